@@ -26,7 +26,7 @@ Partial Public Class J07025画
         J0011.Text = StrConv(J0011.Text, vbNarrow, 0)
         ' An empty field is not numeric, so a blank entry is treated as invalid: it is reset to 0
         ' and triggers the warning like any other bad input.
-        If Not IsNumeric(J0011.Text) Then
+        If Not Decimal.TryParse(J0011.Text, Nothing) Then
             ' The Integer 0 is implicitly converted to the string "0" here, so a reset field shows
             ' "0" and passes the numeric test on the next check.
             J0011.Text = 0
@@ -41,12 +41,12 @@ Partial Public Class J07025画
             ' The pattern has no decimal places, so a fraction is rounded away: 1234.6 becomes
             ' "1,235". Large values are grouped, not cut off: 1234567 becomes "1,234,567", and 0
             ' becomes "0" because the last placeholder is a 0. Under a culture whose group
-            ' separator is a comma, the grouped result passes IsNumeric and Decimal.Parse again,
+            ' separator is a comma, the grouped result passes Decimal.TryParse and Decimal.Parse again,
             ' so running the check twice leaves a valid field unchanged.
             J0011.Text = String.Format("{0:###,###,###,##0}", CDec(J0011.Text))
         End If
         J0012.Text = StrConv(J0012.Text, vbNarrow, 0)
-        If Not IsNumeric(J0012.Text) Then
+        If Not Decimal.TryParse(J0012.Text, Nothing) Then
             J0012.Text = 0
             If Not bRtn Then
                 bRtn = True : siFocus = J0012
@@ -55,7 +55,7 @@ Partial Public Class J07025画
             J0012.Text = String.Format("{0:###,###,###,##0}", CDec(J0012.Text))
         End If
         J0015.Text = StrConv(J0015.Text, vbNarrow, 0)
-        If Not IsNumeric(J0015.Text) Then
+        If Not Decimal.TryParse(J0015.Text, Nothing) Then
             J0015.Text = 0
             If Not bRtn Then
                 bRtn = True : siFocus = J0015
@@ -64,7 +64,7 @@ Partial Public Class J07025画
             J0015.Text = String.Format("{0:###,###,###,##0}", CDec(J0015.Text))
         End If
         J0016.Text = StrConv(J0016.Text, vbNarrow, 0)
-        If Not IsNumeric(J0016.Text) Then
+        If Not Decimal.TryParse(J0016.Text, Nothing) Then
             J0016.Text = 0
             If Not bRtn Then
                 bRtn = True : siFocus = J0016
@@ -73,7 +73,7 @@ Partial Public Class J07025画
             J0016.Text = String.Format("{0:###,###,###,##0}", CDec(J0016.Text))
         End If
         J0017.Text = StrConv(J0017.Text, vbNarrow, 0)
-        If Not IsNumeric(J0017.Text) Then
+        If Not Decimal.TryParse(J0017.Text, Nothing) Then
             J0017.Text = 0
             If Not bRtn Then
                 bRtn = True : siFocus = J0017
@@ -82,7 +82,7 @@ Partial Public Class J07025画
             J0017.Text = String.Format("{0:###,###,###,##0}", CDec(J0017.Text))
         End If
         J0031.Text = StrConv(J0031.Text, vbNarrow, 0)
-        If Not IsNumeric(J0031.Text) Then
+        If Not Decimal.TryParse(J0031.Text, Nothing) Then
             J0031.Text = 0
             If Not bRtn Then
                 bRtn = True : siFocus = J0031
@@ -91,7 +91,7 @@ Partial Public Class J07025画
             J0031.Text = String.Format("{0:###,###,###,##0}", CDec(J0031.Text))
         End If
         J0032.Text = StrConv(J0032.Text, vbNarrow, 0)
-        If Not IsNumeric(J0032.Text) Then
+        If Not Decimal.TryParse(J0032.Text, Nothing) Then
             J0032.Text = 0
             If Not bRtn Then
                 bRtn = True : siFocus = J0032
@@ -100,7 +100,7 @@ Partial Public Class J07025画
             J0032.Text = String.Format("{0:###,###,###,##0}", CDec(J0032.Text))
         End If
         J0035.Text = StrConv(J0035.Text, vbNarrow, 0)
-        If Not IsNumeric(J0035.Text) Then
+        If Not Decimal.TryParse(J0035.Text, Nothing) Then
             J0035.Text = 0
             If Not bRtn Then
                 bRtn = True : siFocus = J0035
@@ -109,7 +109,7 @@ Partial Public Class J07025画
             J0035.Text = String.Format("{0:###,###,###,##0}", CDec(J0035.Text))
         End If
         J0036.Text = StrConv(J0036.Text, vbNarrow, 0)
-        If Not IsNumeric(J0036.Text) Then
+        If Not Decimal.TryParse(J0036.Text, Nothing) Then
             J0036.Text = 0
             If Not bRtn Then
                 bRtn = True : siFocus = J0036
@@ -118,7 +118,7 @@ Partial Public Class J07025画
             J0036.Text = String.Format("{0:###,###,###,##0}", CDec(J0036.Text))
         End If
         J0037.Text = StrConv(J0037.Text, vbNarrow, 0)
-        If Not IsNumeric(J0037.Text) Then
+        If Not Decimal.TryParse(J0037.Text, Nothing) Then
             J0037.Text = 0
             If Not bRtn Then
                 bRtn = True : siFocus = J0037
@@ -127,7 +127,7 @@ Partial Public Class J07025画
             J0037.Text = String.Format("{0:###,###,###,##0}", CDec(J0037.Text))
         End If
         J0051.Text = StrConv(J0051.Text, vbNarrow, 0)
-        If Not IsNumeric(J0051.Text) Then
+        If Not Decimal.TryParse(J0051.Text, Nothing) Then
             J0051.Text = 0
             If Not bRtn Then
                 bRtn = True : siFocus = J0051
@@ -136,7 +136,7 @@ Partial Public Class J07025画
             J0051.Text = String.Format("{0:###,###,###,##0}", CDec(J0051.Text))
         End If
         J0052.Text = StrConv(J0052.Text, vbNarrow, 0)
-        If Not IsNumeric(J0052.Text) Then
+        If Not Decimal.TryParse(J0052.Text, Nothing) Then
             J0052.Text = 0
             If Not bRtn Then
                 bRtn = True : siFocus = J0052
@@ -145,7 +145,7 @@ Partial Public Class J07025画
             J0052.Text = String.Format("{0:###,###,###,##0}", CDec(J0052.Text))
         End If
         J0055.Text = StrConv(J0055.Text, vbNarrow, 0)
-        If Not IsNumeric(J0055.Text) Then
+        If Not Decimal.TryParse(J0055.Text, Nothing) Then
             J0055.Text = 0
             If Not bRtn Then
                 bRtn = True : siFocus = J0055
@@ -154,7 +154,7 @@ Partial Public Class J07025画
             J0055.Text = String.Format("{0:###,###,###,##0}", CDec(J0055.Text))
         End If
         J0056.Text = StrConv(J0056.Text, vbNarrow, 0)
-        If Not IsNumeric(J0056.Text) Then
+        If Not Decimal.TryParse(J0056.Text, Nothing) Then
             J0056.Text = 0
             If Not bRtn Then
                 bRtn = True : siFocus = J0056
@@ -163,7 +163,7 @@ Partial Public Class J07025画
             J0056.Text = String.Format("{0:###,###,###,##0}", CDec(J0056.Text))
         End If
         J0057.Text = StrConv(J0057.Text, vbNarrow, 0)
-        If Not IsNumeric(J0057.Text) Then
+        If Not Decimal.TryParse(J0057.Text, Nothing) Then
             J0057.Text = 0
             If Not bRtn Then
                 bRtn = True : siFocus = J0057
@@ -172,7 +172,7 @@ Partial Public Class J07025画
             J0057.Text = String.Format("{0:###,###,###,##0}", CDec(J0057.Text))
         End If
         J0071.Text = StrConv(J0071.Text, vbNarrow, 0)
-        If Not IsNumeric(J0071.Text) Then
+        If Not Decimal.TryParse(J0071.Text, Nothing) Then
             J0071.Text = 0
             If Not bRtn Then
                 bRtn = True : siFocus = J0071
@@ -181,7 +181,7 @@ Partial Public Class J07025画
             J0071.Text = String.Format("{0:###,###,###,##0}", CDec(J0071.Text))
         End If
         J0072.Text = StrConv(J0072.Text, vbNarrow, 0)
-        If Not IsNumeric(J0072.Text) Then
+        If Not Decimal.TryParse(J0072.Text, Nothing) Then
             J0072.Text = 0
             If Not bRtn Then
                 bRtn = True : siFocus = J0072
@@ -190,7 +190,7 @@ Partial Public Class J07025画
             J0072.Text = String.Format("{0:###,###,###,##0}", CDec(J0072.Text))
         End If
         J0075.Text = StrConv(J0075.Text, vbNarrow, 0)
-        If Not IsNumeric(J0075.Text) Then
+        If Not Decimal.TryParse(J0075.Text, Nothing) Then
             J0075.Text = 0
             If Not bRtn Then
                 bRtn = True : siFocus = J0075
@@ -199,7 +199,7 @@ Partial Public Class J07025画
             J0075.Text = String.Format("{0:###,###,###,##0}", CDec(J0075.Text))
         End If
         J0076.Text = StrConv(J0076.Text, vbNarrow, 0)
-        If Not IsNumeric(J0076.Text) Then
+        If Not Decimal.TryParse(J0076.Text, Nothing) Then
             J0076.Text = 0
             If Not bRtn Then
                 bRtn = True : siFocus = J0076
@@ -208,7 +208,7 @@ Partial Public Class J07025画
             J0076.Text = String.Format("{0:###,###,###,##0}", CDec(J0076.Text))
         End If
         J0091.Text = StrConv(J0091.Text, vbNarrow, 0)
-        If Not IsNumeric(J0091.Text) Then
+        If Not Decimal.TryParse(J0091.Text, Nothing) Then
             J0091.Text = 0
             If Not bRtn Then
                 bRtn = True : siFocus = J0091
@@ -217,7 +217,7 @@ Partial Public Class J07025画
             J0091.Text = String.Format("{0:###,###,###,##0}", CDec(J0091.Text))
         End If
         J0092.Text = StrConv(J0092.Text, vbNarrow, 0)
-        If Not IsNumeric(J0092.Text) Then
+        If Not Decimal.TryParse(J0092.Text, Nothing) Then
             J0092.Text = 0
             If Not bRtn Then
                 bRtn = True : siFocus = J0092
@@ -226,7 +226,7 @@ Partial Public Class J07025画
             J0092.Text = String.Format("{0:###,###,###,##0}", CDec(J0092.Text))
         End If
         J0095.Text = StrConv(J0095.Text, vbNarrow, 0)
-        If Not IsNumeric(J0095.Text) Then
+        If Not Decimal.TryParse(J0095.Text, Nothing) Then
             J0095.Text = 0
             If Not bRtn Then
                 bRtn = True : siFocus = J0095
@@ -235,7 +235,7 @@ Partial Public Class J07025画
             J0095.Text = String.Format("{0:###,###,###,##0}", CDec(J0095.Text))
         End If
         J0096.Text = StrConv(J0096.Text, vbNarrow, 0)
-        If Not IsNumeric(J0096.Text) Then
+        If Not Decimal.TryParse(J0096.Text, Nothing) Then
             J0096.Text = 0
             If Not bRtn Then
                 bRtn = True : siFocus = J0096
@@ -244,7 +244,7 @@ Partial Public Class J07025画
             J0096.Text = String.Format("{0:###,###,###,##0}", CDec(J0096.Text))
         End If
         J0111.Text = StrConv(J0111.Text, vbNarrow, 0)
-        If Not IsNumeric(J0111.Text) Then
+        If Not Decimal.TryParse(J0111.Text, Nothing) Then
             J0111.Text = 0
             If Not bRtn Then
                 bRtn = True : siFocus = J0111
@@ -253,7 +253,7 @@ Partial Public Class J07025画
             J0111.Text = String.Format("{0:###,###,###,##0}", CDec(J0111.Text))
         End If
         J0112.Text = StrConv(J0112.Text, vbNarrow, 0)
-        If Not IsNumeric(J0112.Text) Then
+        If Not Decimal.TryParse(J0112.Text, Nothing) Then
             J0112.Text = 0
             If Not bRtn Then
                 bRtn = True : siFocus = J0112
@@ -262,7 +262,7 @@ Partial Public Class J07025画
             J0112.Text = String.Format("{0:###,###,###,##0}", CDec(J0112.Text))
         End If
         J0115.Text = StrConv(J0115.Text, vbNarrow, 0)
-        If Not IsNumeric(J0115.Text) Then
+        If Not Decimal.TryParse(J0115.Text, Nothing) Then
             J0115.Text = 0
             If Not bRtn Then
                 bRtn = True : siFocus = J0115
@@ -271,7 +271,7 @@ Partial Public Class J07025画
             J0115.Text = String.Format("{0:###,###,###,##0}", CDec(J0115.Text))
         End If
         J0116.Text = StrConv(J0116.Text, vbNarrow, 0)
-        If Not IsNumeric(J0116.Text) Then
+        If Not Decimal.TryParse(J0116.Text, Nothing) Then
             J0116.Text = 0
             If Not bRtn Then
                 bRtn = True : siFocus = J0116
@@ -280,7 +280,7 @@ Partial Public Class J07025画
             J0116.Text = String.Format("{0:###,###,###,##0}", CDec(J0116.Text))
         End If
         J0131.Text = StrConv(J0131.Text, vbNarrow, 0)
-        If Not IsNumeric(J0131.Text) Then
+        If Not Decimal.TryParse(J0131.Text, Nothing) Then
             J0131.Text = 0
             If Not bRtn Then
                 bRtn = True : siFocus = J0131
@@ -289,7 +289,7 @@ Partial Public Class J07025画
             J0131.Text = String.Format("{0:###,###,###,##0}", CDec(J0131.Text))
         End If
         J0132.Text = StrConv(J0132.Text, vbNarrow, 0)
-        If Not IsNumeric(J0132.Text) Then
+        If Not Decimal.TryParse(J0132.Text, Nothing) Then
             J0132.Text = 0
             If Not bRtn Then
                 bRtn = True : siFocus = J0132
@@ -298,7 +298,7 @@ Partial Public Class J07025画
             J0132.Text = String.Format("{0:###,###,###,##0}", CDec(J0132.Text))
         End If
         J0135.Text = StrConv(J0135.Text, vbNarrow, 0)
-        If Not IsNumeric(J0135.Text) Then
+        If Not Decimal.TryParse(J0135.Text, Nothing) Then
             J0135.Text = 0
             If Not bRtn Then
                 bRtn = True : siFocus = J0135
@@ -307,7 +307,7 @@ Partial Public Class J07025画
             J0135.Text = String.Format("{0:###,###,###,##0}", CDec(J0135.Text))
         End If
         J0136.Text = StrConv(J0136.Text, vbNarrow, 0)
-        If Not IsNumeric(J0136.Text) Then
+        If Not Decimal.TryParse(J0136.Text, Nothing) Then
             J0136.Text = 0
             If Not bRtn Then
                 bRtn = True : siFocus = J0136
@@ -316,7 +316,7 @@ Partial Public Class J07025画
             J0136.Text = String.Format("{0:###,###,###,##0}", CDec(J0136.Text))
         End If
         J0137.Text = StrConv(J0137.Text, vbNarrow, 0)
-        If Not IsNumeric(J0137.Text) Then
+        If Not Decimal.TryParse(J0137.Text, Nothing) Then
             J0137.Text = 0
             If Not bRtn Then
                 bRtn = True : siFocus = J0137
@@ -325,7 +325,7 @@ Partial Public Class J07025画
             J0137.Text = String.Format("{0:###,###,###,##0}", CDec(J0137.Text))
         End If
         J0141.Text = StrConv(J0141.Text, vbNarrow, 0)
-        If Not IsNumeric(J0141.Text) Then
+        If Not Decimal.TryParse(J0141.Text, Nothing) Then
             J0141.Text = 0
             If Not bRtn Then
                 bRtn = True : siFocus = J0141
@@ -334,7 +334,7 @@ Partial Public Class J07025画
             J0141.Text = String.Format("{0:###,###,###,##0}", CDec(J0141.Text))
         End If
         J0142.Text = StrConv(J0142.Text, vbNarrow, 0)
-        If Not IsNumeric(J0142.Text) Then
+        If Not Decimal.TryParse(J0142.Text, Nothing) Then
             J0142.Text = 0
             If Not bRtn Then
                 bRtn = True : siFocus = J0142
@@ -343,7 +343,7 @@ Partial Public Class J07025画
             J0142.Text = String.Format("{0:###,###,###,##0}", CDec(J0142.Text))
         End If
         J0145.Text = StrConv(J0145.Text, vbNarrow, 0)
-        If Not IsNumeric(J0145.Text) Then
+        If Not Decimal.TryParse(J0145.Text, Nothing) Then
             J0145.Text = 0
             If Not bRtn Then
                 bRtn = True : siFocus = J0145
@@ -352,7 +352,7 @@ Partial Public Class J07025画
             J0145.Text = String.Format("{0:###,###,###,##0}", CDec(J0145.Text))
         End If
         J0146.Text = StrConv(J0146.Text, vbNarrow, 0)
-        If Not IsNumeric(J0146.Text) Then
+        If Not Decimal.TryParse(J0146.Text, Nothing) Then
             J0146.Text = 0
             If Not bRtn Then
                 bRtn = True : siFocus = J0146
@@ -361,7 +361,7 @@ Partial Public Class J07025画
             J0146.Text = String.Format("{0:###,###,###,##0}", CDec(J0146.Text))
         End If
         J0147.Text = StrConv(J0147.Text, vbNarrow, 0)
-        If Not IsNumeric(J0147.Text) Then
+        If Not Decimal.TryParse(J0147.Text, Nothing) Then
             J0147.Text = 0
             If Not bRtn Then
                 bRtn = True : siFocus = J0147
@@ -370,7 +370,7 @@ Partial Public Class J07025画
             J0147.Text = String.Format("{0:###,###,###,##0}", CDec(J0147.Text))
         End If
         J0161.Text = StrConv(J0161.Text, vbNarrow, 0)
-        If Not IsNumeric(J0161.Text) Then
+        If Not Decimal.TryParse(J0161.Text, Nothing) Then
             J0161.Text = 0
             If Not bRtn Then
                 bRtn = True : siFocus = J0161
@@ -379,7 +379,7 @@ Partial Public Class J07025画
             J0161.Text = String.Format("{0:###,###,###,##0}", CDec(J0161.Text))
         End If
         J0162.Text = StrConv(J0162.Text, vbNarrow, 0)
-        If Not IsNumeric(J0162.Text) Then
+        If Not Decimal.TryParse(J0162.Text, Nothing) Then
             J0162.Text = 0
             If Not bRtn Then
                 bRtn = True : siFocus = J0162
@@ -388,7 +388,7 @@ Partial Public Class J07025画
             J0162.Text = String.Format("{0:###,###,###,##0}", CDec(J0162.Text))
         End If
         J0165.Text = StrConv(J0165.Text, vbNarrow, 0)
-        If Not IsNumeric(J0165.Text) Then
+        If Not Decimal.TryParse(J0165.Text, Nothing) Then
             J0165.Text = 0
             If Not bRtn Then
                 bRtn = True : siFocus = J0165
@@ -397,7 +397,7 @@ Partial Public Class J07025画
             J0165.Text = String.Format("{0:###,###,###,##0}", CDec(J0165.Text))
         End If
         J0166.Text = StrConv(J0166.Text, vbNarrow, 0)
-        If Not IsNumeric(J0166.Text) Then
+        If Not Decimal.TryParse(J0166.Text, Nothing) Then
             J0166.Text = 0
             If Not bRtn Then
                 bRtn = True : siFocus = J0166
@@ -406,7 +406,7 @@ Partial Public Class J07025画
             J0166.Text = String.Format("{0:###,###,###,##0}", CDec(J0166.Text))
         End If
         J0167.Text = StrConv(J0167.Text, vbNarrow, 0)
-        If Not IsNumeric(J0167.Text) Then
+        If Not Decimal.TryParse(J0167.Text, Nothing) Then
             J0167.Text = 0
             If Not bRtn Then
                 bRtn = True : siFocus = J0167
@@ -415,7 +415,7 @@ Partial Public Class J07025画
             J0167.Text = String.Format("{0:###,###,###,##0}", CDec(J0167.Text))
         End If
         J0171.Text = StrConv(J0171.Text, vbNarrow, 0)
-        If Not IsNumeric(J0171.Text) Then
+        If Not Decimal.TryParse(J0171.Text, Nothing) Then
             J0171.Text = 0
             If Not bRtn Then
                 bRtn = True : siFocus = J0171
@@ -424,7 +424,7 @@ Partial Public Class J07025画
             J0171.Text = String.Format("{0:###,###,###,##0}", CDec(J0171.Text))
         End If
         J0172.Text = StrConv(J0172.Text, vbNarrow, 0)
-        If Not IsNumeric(J0172.Text) Then
+        If Not Decimal.TryParse(J0172.Text, Nothing) Then
             J0172.Text = 0
             If Not bRtn Then
                 bRtn = True : siFocus = J0172
@@ -433,7 +433,7 @@ Partial Public Class J07025画
             J0172.Text = String.Format("{0:###,###,###,##0}", CDec(J0172.Text))
         End If
         J0175.Text = StrConv(J0175.Text, vbNarrow, 0)
-        If Not IsNumeric(J0175.Text) Then
+        If Not Decimal.TryParse(J0175.Text, Nothing) Then
             J0175.Text = 0
             If Not bRtn Then
                 bRtn = True : siFocus = J0175
@@ -442,7 +442,7 @@ Partial Public Class J07025画
             J0175.Text = String.Format("{0:###,###,###,##0}", CDec(J0175.Text))
         End If
         J0176.Text = StrConv(J0176.Text, vbNarrow, 0)
-        If Not IsNumeric(J0176.Text) Then
+        If Not Decimal.TryParse(J0176.Text, Nothing) Then
             J0176.Text = 0
             If Not bRtn Then
                 bRtn = True : siFocus = J0176
@@ -451,7 +451,7 @@ Partial Public Class J07025画
             J0176.Text = String.Format("{0:###,###,###,##0}", CDec(J0176.Text))
         End If
         J0177.Text = StrConv(J0177.Text, vbNarrow, 0)
-        If Not IsNumeric(J0177.Text) Then
+        If Not Decimal.TryParse(J0177.Text, Nothing) Then
             J0177.Text = 0
             If Not bRtn Then
                 bRtn = True : siFocus = J0177

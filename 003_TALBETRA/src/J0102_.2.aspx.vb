@@ -651,7 +651,7 @@ Public Class J0102画
         ' Converts full-width digits and signs to half-width before the numeric test, so input
         ' typed in full-width is accepted.
         J0082.Text = StrConv(J0082.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0082.Text) = False Then
+        If Decimal.TryParse(J0082.Text, Nothing) = False Then
             ' A non-numeric entry is replaced with 0, and only the first bad box is remembered for
             ' focus. All five boxes are still normalised before returning.
             J0082.Text = 0
@@ -666,7 +666,7 @@ Public Class J0102画
         End If
 
         J0092.Text = StrConv(J0092.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0092.Text) = False Then
+        If Decimal.TryParse(J0092.Text, Nothing) = False Then
             J0092.Text = 0
             If bln = False Then
                 bln = True
@@ -677,7 +677,7 @@ Public Class J0102画
         End If
 
         J0142.Text = StrConv(J0142.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0142.Text) = False Then
+        If Decimal.TryParse(J0142.Text, Nothing) = False Then
             J0142.Text = 0
             If bln = False Then
                 bln = True
@@ -688,7 +688,7 @@ Public Class J0102画
         End If
 
         J0122.Text = StrConv(J0122.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0122.Text) = False Then
+        If Decimal.TryParse(J0122.Text, Nothing) = False Then
             J0122.Text = 0
             If bln = False Then
                 bln = True
@@ -699,7 +699,7 @@ Public Class J0102画
         End If
 
         J0172.Text = StrConv(J0172.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0172.Text) = False Then
+        If Decimal.TryParse(J0172.Text, Nothing) = False Then
             J0172.Text = 0
             If bln = False Then
                 bln = True

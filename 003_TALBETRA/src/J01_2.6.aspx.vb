@@ -15,12 +15,12 @@ Partial Public Class J01画2
         Dim wErr As Boolean = False
         Dim wFocus As System.Web.UI.WebControls.TextBox = Nothing
 
-        ' Full-width digits and commas are narrowed to half-width first, so IsNumeric accepts
+        ' Full-width digits and commas are narrowed to half-width first, so Decimal.TryParse accepts
         ' input typed in full-width mode.
         J0021.Text = StrConv(J0021.Text, VbStrConv.Narrow, 0)
         ' Every field is checked even after an error is found. Each bad field is reset to "0" in
         ' one pass, but only the first bad field gets focus.
-        If Not IsNumeric(J0021.Text) Then
+        If Not Decimal.TryParse(J0021.Text, Nothing) Then
             J0021.Text = CStr(0)
             If wErr = False Then
                 wErr = True
@@ -33,7 +33,7 @@ Partial Public Class J01画2
         End If
 
         J0022.Text = StrConv(J0022.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0022.Text) Then
+        If Not Decimal.TryParse(J0022.Text, Nothing) Then
             J0022.Text = CStr(0)
             If wErr = False Then
                 wErr = True
@@ -44,7 +44,7 @@ Partial Public Class J01画2
         End If
 
         J0032.Text = StrConv(J0032.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0032.Text) Then
+        If Not Decimal.TryParse(J0032.Text, Nothing) Then
             J0032.Text = CStr(0)
             If wErr = False Then
                 wErr = True
@@ -59,7 +59,7 @@ Partial Public Class J01画2
         '--- 20141210 集計上側(平成25年度)は文字を10文字(半角20文字)にカットする end
 
         J0024.Text = StrConv(J0024.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0024.Text) Then
+        If Not Decimal.TryParse(J0024.Text, Nothing) Then
             J0024.Text = CStr(0)
             If wErr = False Then
                 wErr = True
@@ -70,7 +70,7 @@ Partial Public Class J01画2
         End If
 
         J0034.Text = StrConv(J0034.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0034.Text) Then
+        If Not Decimal.TryParse(J0034.Text, Nothing) Then
             J0034.Text = CStr(0)
             If wErr = False Then
                 wErr = True
@@ -82,7 +82,7 @@ Partial Public Class J01画2
         End If
 
         J0035.Text = StrConv(J0035.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0035.Text) Then
+        If Not Decimal.TryParse(J0035.Text, Nothing) Then
             J0035.Text = CStr(0)
             If wErr = False Then
                 wErr = True
@@ -93,7 +93,7 @@ Partial Public Class J01画2
         End If
 
         J0101.Text = StrConv(J0101.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0101.Text) Then
+        If Not Decimal.TryParse(J0101.Text, Nothing) Then
             J0101.Text = CStr(0)
             If wErr = False Then
                 wErr = True
@@ -104,7 +104,7 @@ Partial Public Class J01画2
         End If
 
         J0131.Text = StrConv(J0131.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0131.Text) Then
+        If Not Decimal.TryParse(J0131.Text, Nothing) Then
             J0131.Text = CStr(0)
             If wErr = False Then
                 wErr = True
@@ -115,7 +115,7 @@ Partial Public Class J01画2
         End If
 
         J0134.Text = StrConv(J0134.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0134.Text) Then
+        If Not Decimal.TryParse(J0134.Text, Nothing) Then
             J0134.Text = CStr(0)
             If wErr = False Then
                 wErr = True
@@ -130,7 +130,7 @@ Partial Public Class J01画2
         '--- 20141210 集計上側(平成25年度)は文字を10文字(半角20文字)にカットする end
 
         J0133.Text = StrConv(J0133.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0133.Text) Then
+        If Not Decimal.TryParse(J0133.Text, Nothing) Then
             J0133.Text = CStr(0)
             If wErr = False Then
                 wErr = True
@@ -141,7 +141,7 @@ Partial Public Class J01画2
         End If
 
         J0136.Text = StrConv(J0136.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0136.Text) Then
+        If Not Decimal.TryParse(J0136.Text, Nothing) Then
             J0136.Text = CStr(0)
             If wErr = False Then
                 wErr = True
@@ -152,7 +152,7 @@ Partial Public Class J01画2
         End If
 
         J0137.Text = StrConv(J0137.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0137.Text) Then
+        If Not Decimal.TryParse(J0137.Text, Nothing) Then
             J0137.Text = CStr(0)
             If wErr = False Then
                 wErr = True
@@ -163,7 +163,7 @@ Partial Public Class J01画2
         End If
 
         J0160.Text = StrConv(J0160.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0160.Text) Then
+        If Not Decimal.TryParse(J0160.Text, Nothing) Then
             J0160.Text = CStr(0)
             If wErr = False Then
                 wErr = True
@@ -175,7 +175,7 @@ Partial Public Class J01画2
         End If
 
         J0052.Text = StrConv(J0052.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0052.Text) Then
+        If Not Decimal.TryParse(J0052.Text, Nothing) Then
             J0052.Text = CStr(0)
             If wErr = False Then
                 wErr = True
@@ -186,7 +186,7 @@ Partial Public Class J01画2
         End If
 
         J0082.Text = StrConv(J0082.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0082.Text) Then
+        If Not Decimal.TryParse(J0082.Text, Nothing) Then
             J0082.Text = CStr(0)
             If wErr = False Then
                 wErr = True
@@ -197,7 +197,7 @@ Partial Public Class J01画2
         End If
 
         J0092.Text = StrConv(J0092.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0092.Text) Then
+        If Not Decimal.TryParse(J0092.Text, Nothing) Then
             J0092.Text = CStr(0)
             If wErr = False Then
                 wErr = True
@@ -208,7 +208,7 @@ Partial Public Class J01画2
         End If
 
         J0142.Text = StrConv(J0142.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0142.Text) Then
+        If Not Decimal.TryParse(J0142.Text, Nothing) Then
             J0142.Text = CStr(0)
             If wErr = False Then
                 wErr = True
@@ -219,7 +219,7 @@ Partial Public Class J01画2
         End If
 
         J0122.Text = StrConv(J0122.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0122.Text) Then
+        If Not Decimal.TryParse(J0122.Text, Nothing) Then
             J0122.Text = CStr(0)
             If wErr = False Then
                 wErr = True
@@ -230,7 +230,7 @@ Partial Public Class J01画2
         End If
 
         J0172.Text = StrConv(J0172.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0172.Text) Then
+        If Not Decimal.TryParse(J0172.Text, Nothing) Then
             J0172.Text = CStr(0)
             If wErr = False Then
                 wErr = True

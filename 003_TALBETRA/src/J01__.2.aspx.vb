@@ -415,7 +415,7 @@ Public Class J01公画
         Dim pControl As System.Web.UI.WebControls.TextBox = Nothing
 
         J0082.Text = StrConv(J0082.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0082.Text) Then
+        If Not Decimal.TryParse(J0082.Text, Nothing) Then
             J0082.Text = 0
             If chk_flg = False Then
                 chk_flg = True
@@ -426,7 +426,7 @@ Public Class J01公画
         End If
 
         J0092.Text = StrConv(J0092.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0092.Text) Then
+        If Not Decimal.TryParse(J0092.Text, Nothing) Then
             J0092.Text = 0
             If chk_flg = False Then
                 chk_flg = True
@@ -437,7 +437,7 @@ Public Class J01公画
         End If
 
         J0142.Text = StrConv(J0142.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0142.Text) Then
+        If Not Decimal.TryParse(J0142.Text, Nothing) Then
             J0142.Text = 0
             If chk_flg = False Then
                 chk_flg = True
@@ -448,7 +448,7 @@ Public Class J01公画
         End If
 
         J0122.Text = StrConv(J0122.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0122.Text) Then
+        If Not Decimal.TryParse(J0122.Text, Nothing) Then
             J0122.Text = 0
             If chk_flg = False Then
                 chk_flg = True
@@ -459,7 +459,7 @@ Public Class J01公画
         End If
 
         J0171.Text = StrConv(J0171.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0171.Text) Then
+        If Not Decimal.TryParse(J0171.Text, Nothing) Then
             J0171.Text = 0
             If chk_flg = False Then
                 chk_flg = True
@@ -470,7 +470,7 @@ Public Class J01公画
         End If
 
         J0172.Text = StrConv(J0172.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0172.Text) Then
+        If Not Decimal.TryParse(J0172.Text, Nothing) Then
             J0172.Text = 0
             If chk_flg = False Then
                 chk_flg = True

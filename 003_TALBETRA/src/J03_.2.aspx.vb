@@ -524,9 +524,9 @@ Partial Public Class J03画
 
         ' Narrow turns full-width digits and commas into half-width, so "１，２００" passes the check.
         J0011.Text = StrConv(J0011.Text, VbStrConv.Narrow)
-        ' IsNumeric accepts thousands separators, so an unchanged formatted value such as "1,200"
+        ' Decimal.TryParse accepts thousands separators, so an unchanged formatted value such as "1,200"
         ' passes and Decimal.Parse reads it back as 1200.
-        If Not IsNumeric(J0011.Text) Then
+        If Not Decimal.TryParse(J0011.Text, Nothing) Then
             ' Bad input is replaced by 0 on screen; only the first bad box is remembered for the
             ' focus.
             J0011.Text = 0
@@ -542,7 +542,7 @@ Partial Public Class J03画
         End If
 
         J0012.Text = StrConv(J0012.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0012.Text) Then
+        If Not Decimal.TryParse(J0012.Text, Nothing) Then
             J0012.Text = 0
             If Not flg Then
                 flg = True
@@ -554,7 +554,7 @@ Partial Public Class J03画
         End If
 
         J0021.Text = StrConv(J0021.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0021.Text) Then
+        If Not Decimal.TryParse(J0021.Text, Nothing) Then
             J0021.Text = 0
             If Not flg Then
                 flg = True
@@ -566,7 +566,7 @@ Partial Public Class J03画
         End If
 
         J0022.Text = StrConv(J0022.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0022.Text) Then
+        If Not Decimal.TryParse(J0022.Text, Nothing) Then
             J0022.Text = 0
             If Not flg Then
                 flg = True
@@ -578,7 +578,7 @@ Partial Public Class J03画
         End If
 
         J0031.Text = StrConv(J0031.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0031.Text) Then
+        If Not Decimal.TryParse(J0031.Text, Nothing) Then
             J0031.Text = 0
             If Not flg Then
                 flg = True
@@ -590,7 +590,7 @@ Partial Public Class J03画
         End If
 
         J0032.Text = StrConv(J0032.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0032.Text) Then
+        If Not Decimal.TryParse(J0032.Text, Nothing) Then
             J0032.Text = 0
             If Not flg Then
                 flg = True
@@ -602,7 +602,7 @@ Partial Public Class J03画
         End If
 
         J0041.Text = StrConv(J0041.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0041.Text) Then
+        If Not Decimal.TryParse(J0041.Text, Nothing) Then
             J0041.Text = 0
             If Not flg Then
                 flg = True
@@ -614,7 +614,7 @@ Partial Public Class J03画
         End If
 
         J0042.Text = StrConv(J0042.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0042.Text) Then
+        If Not Decimal.TryParse(J0042.Text, Nothing) Then
             J0042.Text = 0
             If Not flg Then
                 flg = True
@@ -626,7 +626,7 @@ Partial Public Class J03画
         End If
 
         J0061.Text = StrConv(J0061.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0061.Text) Then
+        If Not Decimal.TryParse(J0061.Text, Nothing) Then
             J0061.Text = 0
             If Not flg Then
                 flg = True
@@ -638,7 +638,7 @@ Partial Public Class J03画
         End If
 
         J0062.Text = StrConv(J0062.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0062.Text) Then
+        If Not Decimal.TryParse(J0062.Text, Nothing) Then
             J0062.Text = 0
             If Not flg Then
                 flg = True
@@ -650,7 +650,7 @@ Partial Public Class J03画
         End If
 
         J0071.Text = StrConv(J0071.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0071.Text) Then
+        If Not Decimal.TryParse(J0071.Text, Nothing) Then
             J0071.Text = 0
             If Not flg Then
                 flg = True
@@ -662,7 +662,7 @@ Partial Public Class J03画
         End If
 
         J0072.Text = StrConv(J0072.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0072.Text) Then
+        If Not Decimal.TryParse(J0072.Text, Nothing) Then
             J0072.Text = 0
             If Not flg Then
                 flg = True
@@ -674,7 +674,7 @@ Partial Public Class J03画
         End If
 
         J0081.Text = StrConv(J0081.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0081.Text) Then
+        If Not Decimal.TryParse(J0081.Text, Nothing) Then
             J0081.Text = 0
             If Not flg Then
                 flg = True
@@ -686,7 +686,7 @@ Partial Public Class J03画
         End If
 
         J0082.Text = StrConv(J0082.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0082.Text) Then
+        If Not Decimal.TryParse(J0082.Text, Nothing) Then
             J0082.Text = 0
             If Not flg Then
                 flg = True
@@ -698,7 +698,7 @@ Partial Public Class J03画
         End If
 
         J0091.Text = StrConv(J0091.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0091.Text) Then
+        If Not Decimal.TryParse(J0091.Text, Nothing) Then
             J0091.Text = 0
             If Not flg Then
                 flg = True
@@ -710,7 +710,7 @@ Partial Public Class J03画
         End If
 
         J0092.Text = StrConv(J0092.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0092.Text) Then
+        If Not Decimal.TryParse(J0092.Text, Nothing) Then
             J0092.Text = 0
             If Not flg Then
                 flg = True
@@ -722,7 +722,7 @@ Partial Public Class J03画
         End If
 
         J0101.Text = StrConv(J0101.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0101.Text) Then
+        If Not Decimal.TryParse(J0101.Text, Nothing) Then
             J0101.Text = 0
             If Not flg Then
                 flg = True
@@ -734,7 +734,7 @@ Partial Public Class J03画
         End If
 
         J0102.Text = StrConv(J0102.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0102.Text) Then
+        If Not Decimal.TryParse(J0102.Text, Nothing) Then
             J0102.Text = 0
             If Not flg Then
                 flg = True
@@ -746,7 +746,7 @@ Partial Public Class J03画
         End If
 
         J0111.Text = StrConv(J0111.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0111.Text) Then
+        If Not Decimal.TryParse(J0111.Text, Nothing) Then
             J0111.Text = 0
             If Not flg Then
                 flg = True
@@ -758,7 +758,7 @@ Partial Public Class J03画
         End If
 
         J0112.Text = StrConv(J0112.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0112.Text) Then
+        If Not Decimal.TryParse(J0112.Text, Nothing) Then
             J0112.Text = 0
             If Not flg Then
                 flg = True
@@ -770,7 +770,7 @@ Partial Public Class J03画
         End If
 
         J0121.Text = StrConv(J0121.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0121.Text) Then
+        If Not Decimal.TryParse(J0121.Text, Nothing) Then
             J0121.Text = 0
             If Not flg Then
                 flg = True
@@ -782,7 +782,7 @@ Partial Public Class J03画
         End If
 
         J0122.Text = StrConv(J0122.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0122.Text) Then
+        If Not Decimal.TryParse(J0122.Text, Nothing) Then
             J0122.Text = 0
             If Not flg Then
                 flg = True
@@ -794,7 +794,7 @@ Partial Public Class J03画
         End If
 
         J0131.Text = StrConv(J0131.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0131.Text) Then
+        If Not Decimal.TryParse(J0131.Text, Nothing) Then
             J0131.Text = 0
             If Not flg Then
                 flg = True
@@ -806,7 +806,7 @@ Partial Public Class J03画
         End If
 
         J0132.Text = StrConv(J0132.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0132.Text) Then
+        If Not Decimal.TryParse(J0132.Text, Nothing) Then
             J0132.Text = 0
             If Not flg Then
                 flg = True

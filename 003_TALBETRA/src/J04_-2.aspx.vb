@@ -30,11 +30,11 @@ Partial Public Class J04画
         ' half-width digits, can handle it, and the stored text ends up half-width. The narrowed
         ' text is written back to the box even when the value then fails the test.
         J001101.Text = StrConv(J001101.Text, VbStrConv.Narrow)
-        ' IsNumeric("") is False, so an empty field counts as invalid: it is reset to "0" and can
+        ' Decimal.TryParse("") is False, so an empty field counts as invalid: it is reset to "0" and can
         ' take the focus. Text this method formatted earlier, such as "1,234", passes this test
         ' and Decimal.Parse again under the same culture, so checking the page a second time
         ' leaves the values unchanged.
-        If IsNumeric(J001101.Text) = False Then
+        If Decimal.TryParse(J001101.Text, Nothing) = False Then
             ' The Integer 0 is converted to the string "0" and the text the user typed is
             ' discarded. After the redisplay, only the focus shows which field was wrong, and only
             ' for the first one.
@@ -62,7 +62,7 @@ Partial Public Class J04画
         J001201.Text = cm.StrCut(J001201.Text, J001201.MaxLength)   '女子定員
         J001301.Text = cm.StrCut(J001301.Text, J001301.MaxLength)   '定員充足率
         J001401.Text = StrConv(J001401.Text, VbStrConv.Narrow)
-        If IsNumeric(J001401.Text) = False Then
+        If Decimal.TryParse(J001401.Text, Nothing) = False Then
             ' Reset to "0" before the guard below, so this field is zeroed even when an earlier
             ' field already holds the focus.
             J001401.Text = 0
@@ -82,7 +82,7 @@ Partial Public Class J04画
         J001601.Text = StrConv(J001601.Text, VbStrConv.Narrow)
         ' J0016xx is the only kind of row field kept with a decimal part; the other checked fields
         ' round to whole numbers.
-        If IsNumeric(J001601.Text) = False Then
+        If Decimal.TryParse(J001601.Text, Nothing) = False Then
             J001601.Text = 0
             If flg = False Then
                 flg = True
@@ -98,7 +98,7 @@ Partial Public Class J04画
         ' The numeric fields are never cut to MaxLength, and the formats add separators, so the
         ' result can be longer than what was typed: 12345 becomes "12,345", six characters.
         J001801.Text = StrConv(J001801.Text, VbStrConv.Narrow)
-        If IsNumeric(J001801.Text) = False Then
+        If Decimal.TryParse(J001801.Text, Nothing) = False Then
             J001801.Text = 0
             If flg = False Then
                 flg = True
@@ -115,7 +115,7 @@ Partial Public Class J04画
         ' made in every copy or the rows will disagree.
         J001002.Text = cm.StrCut(J001002.Text, J001002.MaxLength)  '男子定員
         J001102.Text = StrConv(J001102.Text, VbStrConv.Narrow)
-        If IsNumeric(J001102.Text) = False Then
+        If Decimal.TryParse(J001102.Text, Nothing) = False Then
             J001102.Text = 0
             If flg = False Then
                 flg = True
@@ -128,7 +128,7 @@ Partial Public Class J04画
         J001202.Text = cm.StrCut(J001202.Text, J001202.MaxLength)   '女子定員
         J001302.Text = cm.StrCut(J001302.Text, J001302.MaxLength)   '定員充足率
         J001402.Text = StrConv(J001402.Text, VbStrConv.Narrow)
-        If IsNumeric(J001402.Text) = False Then
+        If Decimal.TryParse(J001402.Text, Nothing) = False Then
             J001402.Text = 0
             If flg = False Then
                 flg = True
@@ -140,7 +140,7 @@ Partial Public Class J04画
 
         J001502.Text = cm.StrCut(J001502.Text, J001502.MaxLength)   '志願倍率
         J001602.Text = StrConv(J001602.Text, VbStrConv.Narrow)
-        If IsNumeric(J001602.Text) = False Then
+        If Decimal.TryParse(J001602.Text, Nothing) = False Then
             J001602.Text = 0
             If flg = False Then
                 flg = True
@@ -151,7 +151,7 @@ Partial Public Class J04画
         End If
 
         J001802.Text = StrConv(J001802.Text, VbStrConv.Narrow)
-        If IsNumeric(J001802.Text) = False Then
+        If Decimal.TryParse(J001802.Text, Nothing) = False Then
             J001802.Text = 0
             If flg = False Then
                 flg = True
@@ -164,7 +164,7 @@ Partial Public Class J04画
 
         J001003.Text = cm.StrCut(J001003.Text, J001003.MaxLength)  '男子定員
         J001103.Text = StrConv(J001103.Text, VbStrConv.Narrow)
-        If IsNumeric(J001103.Text) = False Then
+        If Decimal.TryParse(J001103.Text, Nothing) = False Then
             J001103.Text = 0
             If flg = False Then
                 flg = True
@@ -177,7 +177,7 @@ Partial Public Class J04画
         J001203.Text = cm.StrCut(J001203.Text, J001203.MaxLength)   '女子定員
         J001303.Text = cm.StrCut(J001303.Text, J001303.MaxLength)   '定員充足率
         J001403.Text = StrConv(J001403.Text, VbStrConv.Narrow)
-        If IsNumeric(J001403.Text) = False Then
+        If Decimal.TryParse(J001403.Text, Nothing) = False Then
             J001403.Text = 0
             If flg = False Then
                 flg = True
@@ -189,7 +189,7 @@ Partial Public Class J04画
 
         J001503.Text = cm.StrCut(J001503.Text, J001503.MaxLength)   '志願倍率
         J001603.Text = StrConv(J001603.Text, VbStrConv.Narrow)
-        If IsNumeric(J001603.Text) = False Then
+        If Decimal.TryParse(J001603.Text, Nothing) = False Then
             J001603.Text = 0
             If flg = False Then
                 flg = True
@@ -200,7 +200,7 @@ Partial Public Class J04画
         End If
 
         J001803.Text = StrConv(J001803.Text, VbStrConv.Narrow)
-        If IsNumeric(J001803.Text) = False Then
+        If Decimal.TryParse(J001803.Text, Nothing) = False Then
             J001803.Text = 0
             If flg = False Then
                 flg = True
@@ -213,7 +213,7 @@ Partial Public Class J04画
 
         J001004.Text = cm.StrCut(J001004.Text, J001004.MaxLength)  '男子定員
         J001104.Text = StrConv(J001104.Text, VbStrConv.Narrow)
-        If IsNumeric(J001104.Text) = False Then
+        If Decimal.TryParse(J001104.Text, Nothing) = False Then
             J001104.Text = 0
             If flg = False Then
                 flg = True
@@ -226,7 +226,7 @@ Partial Public Class J04画
         J001204.Text = cm.StrCut(J001204.Text, J001204.MaxLength)   '女子定員
         J001304.Text = cm.StrCut(J001304.Text, J001304.MaxLength)   '定員充足率
         J001404.Text = StrConv(J001404.Text, VbStrConv.Narrow)
-        If IsNumeric(J001404.Text) = False Then
+        If Decimal.TryParse(J001404.Text, Nothing) = False Then
             J001404.Text = 0
             If flg = False Then
                 flg = True
@@ -238,7 +238,7 @@ Partial Public Class J04画
 
         J001504.Text = cm.StrCut(J001504.Text, J001504.MaxLength)   '志願倍率
         J001604.Text = StrConv(J001604.Text, VbStrConv.Narrow)
-        If IsNumeric(J001604.Text) = False Then
+        If Decimal.TryParse(J001604.Text, Nothing) = False Then
             J001604.Text = 0
             If flg = False Then
                 flg = True
@@ -249,7 +249,7 @@ Partial Public Class J04画
         End If
 
         J001804.Text = StrConv(J001804.Text, VbStrConv.Narrow)
-        If IsNumeric(J001804.Text) = False Then
+        If Decimal.TryParse(J001804.Text, Nothing) = False Then
             J001804.Text = 0
             If flg = False Then
                 flg = True
@@ -262,7 +262,7 @@ Partial Public Class J04画
 
         J001005.Text = cm.StrCut(J001005.Text, J001005.MaxLength)  '男子定員
         J001105.Text = StrConv(J001105.Text, VbStrConv.Narrow)
-        If IsNumeric(J001105.Text) = False Then
+        If Decimal.TryParse(J001105.Text, Nothing) = False Then
             J001105.Text = 0
             If flg = False Then
                 flg = True
@@ -275,7 +275,7 @@ Partial Public Class J04画
         J001205.Text = cm.StrCut(J001205.Text, J001205.MaxLength)   '女子定員
         J001305.Text = cm.StrCut(J001305.Text, J001305.MaxLength)   '定員充足率
         J001405.Text = StrConv(J001405.Text, VbStrConv.Narrow)
-        If IsNumeric(J001405.Text) = False Then
+        If Decimal.TryParse(J001405.Text, Nothing) = False Then
             J001405.Text = 0
             If flg = False Then
                 flg = True
@@ -287,7 +287,7 @@ Partial Public Class J04画
 
         J001505.Text = cm.StrCut(J001505.Text, J001505.MaxLength)   '志願倍率
         J001605.Text = StrConv(J001605.Text, VbStrConv.Narrow)
-        If IsNumeric(J001605.Text) = False Then
+        If Decimal.TryParse(J001605.Text, Nothing) = False Then
             J001605.Text = 0
             If flg = False Then
                 flg = True
@@ -298,7 +298,7 @@ Partial Public Class J04画
         End If
 
         J001805.Text = StrConv(J001805.Text, VbStrConv.Narrow)
-        If IsNumeric(J001805.Text) = False Then
+        If Decimal.TryParse(J001805.Text, Nothing) = False Then
             J001805.Text = 0
             If flg = False Then
                 flg = True
@@ -312,7 +312,7 @@ Partial Public Class J04画
 
         J001006.Text = cm.StrCut(J001006.Text, J001006.MaxLength)  '男子定員
         J001106.Text = StrConv(J001106.Text, VbStrConv.Narrow)
-        If IsNumeric(J001106.Text) = False Then
+        If Decimal.TryParse(J001106.Text, Nothing) = False Then
             J001106.Text = 0
             If flg = False Then
                 flg = True
@@ -325,7 +325,7 @@ Partial Public Class J04画
         J001206.Text = cm.StrCut(J001206.Text, J001206.MaxLength)   '女子定員
         J001306.Text = cm.StrCut(J001306.Text, J001306.MaxLength)   '定員充足率
         J001406.Text = StrConv(J001406.Text, VbStrConv.Narrow)
-        If IsNumeric(J001406.Text) = False Then
+        If Decimal.TryParse(J001406.Text, Nothing) = False Then
             J001406.Text = 0
             If flg = False Then
                 flg = True
@@ -337,7 +337,7 @@ Partial Public Class J04画
 
         J001506.Text = cm.StrCut(J001506.Text, J001506.MaxLength)   '志願倍率
         J001606.Text = StrConv(J001606.Text, VbStrConv.Narrow)
-        If IsNumeric(J001606.Text) = False Then
+        If Decimal.TryParse(J001606.Text, Nothing) = False Then
             J001606.Text = 0
             If flg = False Then
                 flg = True
@@ -348,7 +348,7 @@ Partial Public Class J04画
         End If
 
         J001806.Text = StrConv(J001806.Text, VbStrConv.Narrow)
-        If IsNumeric(J001806.Text) = False Then
+        If Decimal.TryParse(J001806.Text, Nothing) = False Then
             J001806.Text = 0
             If flg = False Then
                 flg = True
@@ -361,7 +361,7 @@ Partial Public Class J04画
 
         J001007.Text = cm.StrCut(J001007.Text, J001007.MaxLength)  '男子定員
         J001107.Text = StrConv(J001107.Text, VbStrConv.Narrow)
-        If IsNumeric(J001107.Text) = False Then
+        If Decimal.TryParse(J001107.Text, Nothing) = False Then
             J001107.Text = 0
             If flg = False Then
                 flg = True
@@ -374,7 +374,7 @@ Partial Public Class J04画
         J001207.Text = cm.StrCut(J001207.Text, J001207.MaxLength)   '女子定員
         J001307.Text = cm.StrCut(J001307.Text, J001307.MaxLength)   '定員充足率
         J001407.Text = StrConv(J001407.Text, VbStrConv.Narrow)
-        If IsNumeric(J001407.Text) = False Then
+        If Decimal.TryParse(J001407.Text, Nothing) = False Then
             J001407.Text = 0
             If flg = False Then
                 flg = True
@@ -386,7 +386,7 @@ Partial Public Class J04画
 
         J001507.Text = cm.StrCut(J001507.Text, J001507.MaxLength)   '志願倍率
         J001607.Text = StrConv(J001607.Text, VbStrConv.Narrow)
-        If IsNumeric(J001607.Text) = False Then
+        If Decimal.TryParse(J001607.Text, Nothing) = False Then
             J001607.Text = 0
             If flg = False Then
                 flg = True
@@ -397,7 +397,7 @@ Partial Public Class J04画
         End If
 
         J001807.Text = StrConv(J001807.Text, VbStrConv.Narrow)
-        If IsNumeric(J001807.Text) = False Then
+        If Decimal.TryParse(J001807.Text, Nothing) = False Then
             J001807.Text = 0
             If flg = False Then
                 flg = True
@@ -410,7 +410,7 @@ Partial Public Class J04画
 
         J001008.Text = cm.StrCut(J001008.Text, J001008.MaxLength)  '男子定員
         J001108.Text = StrConv(J001108.Text, VbStrConv.Narrow)
-        If IsNumeric(J001108.Text) = False Then
+        If Decimal.TryParse(J001108.Text, Nothing) = False Then
             J001108.Text = 0
             If flg = False Then
                 flg = True
@@ -423,7 +423,7 @@ Partial Public Class J04画
         J001208.Text = cm.StrCut(J001208.Text, J001208.MaxLength)   '女子定員
         J001308.Text = cm.StrCut(J001308.Text, J001308.MaxLength)   '定員充足率
         J001408.Text = StrConv(J001408.Text, VbStrConv.Narrow)
-        If IsNumeric(J001408.Text) = False Then
+        If Decimal.TryParse(J001408.Text, Nothing) = False Then
             J001408.Text = 0
             If flg = False Then
                 flg = True
@@ -435,7 +435,7 @@ Partial Public Class J04画
 
         J001508.Text = cm.StrCut(J001508.Text, J001508.MaxLength)   '志願倍率
         J001608.Text = StrConv(J001608.Text, VbStrConv.Narrow)
-        If IsNumeric(J001608.Text) = False Then
+        If Decimal.TryParse(J001608.Text, Nothing) = False Then
             J001608.Text = 0
             If flg = False Then
                 flg = True
@@ -446,7 +446,7 @@ Partial Public Class J04画
         End If
 
         J001808.Text = StrConv(J001808.Text, VbStrConv.Narrow)
-        If IsNumeric(J001808.Text) = False Then
+        If Decimal.TryParse(J001808.Text, Nothing) = False Then
             J001808.Text = 0
             If flg = False Then
                 flg = True
@@ -459,7 +459,7 @@ Partial Public Class J04画
 
         J001009.Text = cm.StrCut(J001009.Text, J001009.MaxLength)  '男子定員
         J001109.Text = StrConv(J001109.Text, VbStrConv.Narrow)
-        If IsNumeric(J001109.Text) = False Then
+        If Decimal.TryParse(J001109.Text, Nothing) = False Then
             J001109.Text = 0
             If flg = False Then
                 flg = True
@@ -472,7 +472,7 @@ Partial Public Class J04画
         J001209.Text = cm.StrCut(J001209.Text, J001209.MaxLength)   '女子定員
         J001309.Text = cm.StrCut(J001309.Text, J001309.MaxLength)   '定員充足率
         J001409.Text = StrConv(J001409.Text, VbStrConv.Narrow)
-        If IsNumeric(J001409.Text) = False Then
+        If Decimal.TryParse(J001409.Text, Nothing) = False Then
             J001409.Text = 0
             If flg = False Then
                 flg = True
@@ -484,7 +484,7 @@ Partial Public Class J04画
 
         J001509.Text = cm.StrCut(J001509.Text, J001509.MaxLength)   '志願倍率
         J001609.Text = StrConv(J001609.Text, VbStrConv.Narrow)
-        If IsNumeric(J001609.Text) = False Then
+        If Decimal.TryParse(J001609.Text, Nothing) = False Then
             J001609.Text = 0
             If flg = False Then
                 flg = True
@@ -495,7 +495,7 @@ Partial Public Class J04画
         End If
 
         J001809.Text = StrConv(J001809.Text, VbStrConv.Narrow)
-        If IsNumeric(J001809.Text) = False Then
+        If Decimal.TryParse(J001809.Text, Nothing) = False Then
             J001809.Text = 0
             If flg = False Then
                 flg = True
@@ -508,7 +508,7 @@ Partial Public Class J04画
 
         J001010.Text = cm.StrCut(J001010.Text, J001010.MaxLength)  '男子定員
         J001110.Text = StrConv(J001110.Text, VbStrConv.Narrow)
-        If IsNumeric(J001110.Text) = False Then
+        If Decimal.TryParse(J001110.Text, Nothing) = False Then
             J001110.Text = 0
             If flg = False Then
                 flg = True
@@ -521,7 +521,7 @@ Partial Public Class J04画
         J001210.Text = cm.StrCut(J001210.Text, J001210.MaxLength)   '女子定員
         J001310.Text = cm.StrCut(J001310.Text, J001310.MaxLength)   '定員充足率
         J001410.Text = StrConv(J001410.Text, VbStrConv.Narrow)
-        If IsNumeric(J001410.Text) = False Then
+        If Decimal.TryParse(J001410.Text, Nothing) = False Then
             J001410.Text = 0
             If flg = False Then
                 flg = True
@@ -533,7 +533,7 @@ Partial Public Class J04画
 
         J001510.Text = cm.StrCut(J001510.Text, J001510.MaxLength)   '志願倍率
         J001610.Text = StrConv(J001610.Text, VbStrConv.Narrow)
-        If IsNumeric(J001610.Text) = False Then
+        If Decimal.TryParse(J001610.Text, Nothing) = False Then
             J001610.Text = 0
             If flg = False Then
                 flg = True
@@ -544,7 +544,7 @@ Partial Public Class J04画
         End If
 
         J001810.Text = StrConv(J001810.Text, VbStrConv.Narrow)
-        If IsNumeric(J001810.Text) = False Then
+        If Decimal.TryParse(J001810.Text, Nothing) = False Then
             J001810.Text = 0
             If flg = False Then
                 flg = True
@@ -557,7 +557,7 @@ Partial Public Class J04画
 
         J001011.Text = cm.StrCut(J001011.Text, J001011.MaxLength)  '男子定員
         J001111.Text = StrConv(J001111.Text, VbStrConv.Narrow)
-        If IsNumeric(J001111.Text) = False Then
+        If Decimal.TryParse(J001111.Text, Nothing) = False Then
             J001111.Text = 0
             If flg = False Then
                 flg = True
@@ -570,7 +570,7 @@ Partial Public Class J04画
         J001211.Text = cm.StrCut(J001211.Text, J001211.MaxLength)   '女子定員
         J001311.Text = cm.StrCut(J001311.Text, J001311.MaxLength)   '定員充足率
         J001411.Text = StrConv(J001411.Text, VbStrConv.Narrow)
-        If IsNumeric(J001411.Text) = False Then
+        If Decimal.TryParse(J001411.Text, Nothing) = False Then
             J001411.Text = 0
             If flg = False Then
                 flg = True
@@ -582,7 +582,7 @@ Partial Public Class J04画
 
         J001511.Text = cm.StrCut(J001511.Text, J001511.MaxLength)   '志願倍率
         J001611.Text = StrConv(J001611.Text, VbStrConv.Narrow)
-        If IsNumeric(J001611.Text) = False Then
+        If Decimal.TryParse(J001611.Text, Nothing) = False Then
             J001611.Text = 0
             If flg = False Then
                 flg = True
@@ -593,7 +593,7 @@ Partial Public Class J04画
         End If
 
         J001811.Text = StrConv(J001811.Text, VbStrConv.Narrow)
-        If IsNumeric(J001811.Text) = False Then
+        If Decimal.TryParse(J001811.Text, Nothing) = False Then
             J001811.Text = 0
             If flg = False Then
                 flg = True
@@ -606,7 +606,7 @@ Partial Public Class J04画
 
         J001012.Text = cm.StrCut(J001012.Text, J001012.MaxLength)  '男子定員
         J001112.Text = StrConv(J001112.Text, VbStrConv.Narrow)
-        If IsNumeric(J001112.Text) = False Then
+        If Decimal.TryParse(J001112.Text, Nothing) = False Then
             J001112.Text = 0
             If flg = False Then
                 flg = True
@@ -619,7 +619,7 @@ Partial Public Class J04画
         J001212.Text = cm.StrCut(J001212.Text, J001212.MaxLength)   '女子定員
         J001312.Text = cm.StrCut(J001312.Text, J001312.MaxLength)   '定員充足率
         J001412.Text = StrConv(J001412.Text, VbStrConv.Narrow)
-        If IsNumeric(J001412.Text) = False Then
+        If Decimal.TryParse(J001412.Text, Nothing) = False Then
             J001412.Text = 0
             If flg = False Then
                 flg = True
@@ -631,7 +631,7 @@ Partial Public Class J04画
 
         J001512.Text = cm.StrCut(J001512.Text, J001512.MaxLength)   '志願倍率
         J001612.Text = StrConv(J001612.Text, VbStrConv.Narrow)
-        If IsNumeric(J001612.Text) = False Then
+        If Decimal.TryParse(J001612.Text, Nothing) = False Then
             J001612.Text = 0
             If flg = False Then
                 flg = True
@@ -642,7 +642,7 @@ Partial Public Class J04画
         End If
 
         J001812.Text = StrConv(J001812.Text, VbStrConv.Narrow)
-        If IsNumeric(J001812.Text) = False Then
+        If Decimal.TryParse(J001812.Text, Nothing) = False Then
             J001812.Text = 0
             If flg = False Then
                 flg = True
@@ -655,7 +655,7 @@ Partial Public Class J04画
 
         J001013.Text = cm.StrCut(J001013.Text, J001013.MaxLength)  '男子定員
         J001113.Text = StrConv(J001113.Text, VbStrConv.Narrow)
-        If IsNumeric(J001113.Text) = False Then
+        If Decimal.TryParse(J001113.Text, Nothing) = False Then
             J001113.Text = 0
             If flg = False Then
                 flg = True
@@ -668,7 +668,7 @@ Partial Public Class J04画
         J001213.Text = cm.StrCut(J001213.Text, J001213.MaxLength)   '女子定員
         J001313.Text = cm.StrCut(J001313.Text, J001313.MaxLength)   '定員充足率
         J001413.Text = StrConv(J001413.Text, VbStrConv.Narrow)
-        If IsNumeric(J001413.Text) = False Then
+        If Decimal.TryParse(J001413.Text, Nothing) = False Then
             J001413.Text = 0
             If flg = False Then
                 flg = True
@@ -680,7 +680,7 @@ Partial Public Class J04画
 
         J001513.Text = cm.StrCut(J001513.Text, J001513.MaxLength)   '志願倍率
         J001613.Text = StrConv(J001613.Text, VbStrConv.Narrow)
-        If IsNumeric(J001613.Text) = False Then
+        If Decimal.TryParse(J001613.Text, Nothing) = False Then
             J001613.Text = 0
             If flg = False Then
                 flg = True
@@ -691,7 +691,7 @@ Partial Public Class J04画
         End If
 
         J001813.Text = StrConv(J001813.Text, VbStrConv.Narrow)
-        If IsNumeric(J001813.Text) = False Then
+        If Decimal.TryParse(J001813.Text, Nothing) = False Then
             J001813.Text = 0
             If flg = False Then
                 flg = True
@@ -704,7 +704,7 @@ Partial Public Class J04画
 
         J001014.Text = cm.StrCut(J001014.Text, J001014.MaxLength)  '男子定員
         J001114.Text = StrConv(J001114.Text, VbStrConv.Narrow)
-        If IsNumeric(J001114.Text) = False Then
+        If Decimal.TryParse(J001114.Text, Nothing) = False Then
             J001114.Text = 0
             If flg = False Then
                 flg = True
@@ -717,7 +717,7 @@ Partial Public Class J04画
         J001214.Text = cm.StrCut(J001214.Text, J001214.MaxLength)   '女子定員
         J001314.Text = cm.StrCut(J001314.Text, J001314.MaxLength)   '定員充足率
         J001414.Text = StrConv(J001414.Text, VbStrConv.Narrow)
-        If IsNumeric(J001414.Text) = False Then
+        If Decimal.TryParse(J001414.Text, Nothing) = False Then
             J001414.Text = 0
             If flg = False Then
                 flg = True
@@ -729,7 +729,7 @@ Partial Public Class J04画
 
         J001514.Text = cm.StrCut(J001514.Text, J001514.MaxLength)   '志願倍率
         J001614.Text = StrConv(J001614.Text, VbStrConv.Narrow)
-        If IsNumeric(J001614.Text) = False Then
+        If Decimal.TryParse(J001614.Text, Nothing) = False Then
             J001614.Text = 0
             If flg = False Then
                 flg = True
@@ -740,7 +740,7 @@ Partial Public Class J04画
         End If
 
         J001814.Text = StrConv(J001814.Text, VbStrConv.Narrow)
-        If IsNumeric(J001814.Text) = False Then
+        If Decimal.TryParse(J001814.Text, Nothing) = False Then
             J001814.Text = 0
             If flg = False Then
                 flg = True
@@ -752,7 +752,7 @@ Partial Public Class J04画
 
         J001015.Text = cm.StrCut(J001015.Text, J001015.MaxLength)  '男子定員
         J001115.Text = StrConv(J001115.Text, VbStrConv.Narrow)
-        If IsNumeric(J001115.Text) = False Then
+        If Decimal.TryParse(J001115.Text, Nothing) = False Then
             J001115.Text = 0
             If flg = False Then
                 flg = True
@@ -765,7 +765,7 @@ Partial Public Class J04画
         J001215.Text = cm.StrCut(J001215.Text, J001215.MaxLength)   '女子定員
         J001315.Text = cm.StrCut(J001315.Text, J001315.MaxLength)   '定員充足率
         J001415.Text = StrConv(J001415.Text, VbStrConv.Narrow)
-        If IsNumeric(J001415.Text) = False Then
+        If Decimal.TryParse(J001415.Text, Nothing) = False Then
             J001415.Text = 0
             If flg = False Then
                 flg = True
@@ -777,7 +777,7 @@ Partial Public Class J04画
 
         J001515.Text = cm.StrCut(J001515.Text, J001515.MaxLength)   '志願倍率
         J001615.Text = StrConv(J001615.Text, VbStrConv.Narrow)
-        If IsNumeric(J001615.Text) = False Then
+        If Decimal.TryParse(J001615.Text, Nothing) = False Then
             J001615.Text = 0
             If flg = False Then
                 flg = True
@@ -788,7 +788,7 @@ Partial Public Class J04画
         End If
 
         J001815.Text = StrConv(J001815.Text, VbStrConv.Narrow)
-        If IsNumeric(J001815.Text) = False Then
+        If Decimal.TryParse(J001815.Text, Nothing) = False Then
             J001815.Text = 0
             If flg = False Then
                 flg = True
@@ -801,7 +801,7 @@ Partial Public Class J04画
 
         J001016.Text = cm.StrCut(J001016.Text, J001016.MaxLength)  '男子定員
         J001116.Text = StrConv(J001116.Text, VbStrConv.Narrow)
-        If IsNumeric(J001116.Text) = False Then
+        If Decimal.TryParse(J001116.Text, Nothing) = False Then
             J001116.Text = 0
             If flg = False Then
                 flg = True
@@ -814,7 +814,7 @@ Partial Public Class J04画
         J001216.Text = cm.StrCut(J001216.Text, J001216.MaxLength)   '女子定員
         J001316.Text = cm.StrCut(J001316.Text, J001316.MaxLength)   '定員充足率
         J001416.Text = StrConv(J001416.Text, VbStrConv.Narrow)
-        If IsNumeric(J001416.Text) = False Then
+        If Decimal.TryParse(J001416.Text, Nothing) = False Then
             J001416.Text = 0
             If flg = False Then
                 flg = True
@@ -826,7 +826,7 @@ Partial Public Class J04画
 
         J001516.Text = cm.StrCut(J001516.Text, J001516.MaxLength)   '志願倍率
         J001616.Text = StrConv(J001616.Text, VbStrConv.Narrow)
-        If IsNumeric(J001616.Text) = False Then
+        If Decimal.TryParse(J001616.Text, Nothing) = False Then
             J001616.Text = 0
             If flg = False Then
                 flg = True
@@ -837,7 +837,7 @@ Partial Public Class J04画
         End If
 
         J001816.Text = StrConv(J001816.Text, VbStrConv.Narrow)
-        If IsNumeric(J001816.Text) = False Then
+        If Decimal.TryParse(J001816.Text, Nothing) = False Then
             J001816.Text = 0
             If flg = False Then
                 flg = True
@@ -850,7 +850,7 @@ Partial Public Class J04画
 
         J001017.Text = cm.StrCut(J001017.Text, J001017.MaxLength)  '男子定員
         J001117.Text = StrConv(J001117.Text, VbStrConv.Narrow)
-        If IsNumeric(J001117.Text) = False Then
+        If Decimal.TryParse(J001117.Text, Nothing) = False Then
             J001117.Text = 0
             If flg = False Then
                 flg = True
@@ -863,7 +863,7 @@ Partial Public Class J04画
         J001217.Text = cm.StrCut(J001217.Text, J001217.MaxLength)   '女子定員
         J001317.Text = cm.StrCut(J001317.Text, J001317.MaxLength)   '定員充足率
         J001417.Text = StrConv(J001417.Text, VbStrConv.Narrow)
-        If IsNumeric(J001417.Text) = False Then
+        If Decimal.TryParse(J001417.Text, Nothing) = False Then
             J001417.Text = 0
             If flg = False Then
                 flg = True
@@ -875,7 +875,7 @@ Partial Public Class J04画
 
         J001517.Text = cm.StrCut(J001517.Text, J001517.MaxLength)   '志願倍率
         J001617.Text = StrConv(J001617.Text, VbStrConv.Narrow)
-        If IsNumeric(J001617.Text) = False Then
+        If Decimal.TryParse(J001617.Text, Nothing) = False Then
             J001617.Text = 0
             If flg = False Then
                 flg = True
@@ -886,7 +886,7 @@ Partial Public Class J04画
         End If
 
         J001817.Text = StrConv(J001817.Text, VbStrConv.Narrow)
-        If IsNumeric(J001817.Text) = False Then
+        If Decimal.TryParse(J001817.Text, Nothing) = False Then
             J001817.Text = 0
             If flg = False Then
                 flg = True
@@ -899,7 +899,7 @@ Partial Public Class J04画
 
         J001018.Text = cm.StrCut(J001018.Text, J001018.MaxLength)  '男子定員
         J001118.Text = StrConv(J001118.Text, VbStrConv.Narrow)
-        If IsNumeric(J001118.Text) = False Then
+        If Decimal.TryParse(J001118.Text, Nothing) = False Then
             J001118.Text = 0
             If flg = False Then
                 flg = True
@@ -912,7 +912,7 @@ Partial Public Class J04画
         J001218.Text = cm.StrCut(J001218.Text, J001218.MaxLength)   '女子定員
         J001318.Text = cm.StrCut(J001318.Text, J001318.MaxLength)   '定員充足率
         J001418.Text = StrConv(J001418.Text, VbStrConv.Narrow)
-        If IsNumeric(J001418.Text) = False Then
+        If Decimal.TryParse(J001418.Text, Nothing) = False Then
             J001418.Text = 0
             If flg = False Then
                 flg = True
@@ -924,7 +924,7 @@ Partial Public Class J04画
 
         J001518.Text = cm.StrCut(J001518.Text, J001518.MaxLength)   '志願倍率
         J001618.Text = StrConv(J001618.Text, VbStrConv.Narrow)
-        If IsNumeric(J001618.Text) = False Then
+        If Decimal.TryParse(J001618.Text, Nothing) = False Then
             J001618.Text = 0
             If flg = False Then
                 flg = True
@@ -935,7 +935,7 @@ Partial Public Class J04画
         End If
 
         J001818.Text = StrConv(J001818.Text, VbStrConv.Narrow)
-        If IsNumeric(J001818.Text) = False Then
+        If Decimal.TryParse(J001818.Text, Nothing) = False Then
             J001818.Text = 0
             If flg = False Then
                 flg = True
@@ -948,7 +948,7 @@ Partial Public Class J04画
 
         J001019.Text = cm.StrCut(J001019.Text, J001019.MaxLength)  '男子定員
         J001119.Text = StrConv(J001119.Text, VbStrConv.Narrow)
-        If IsNumeric(J001119.Text) = False Then
+        If Decimal.TryParse(J001119.Text, Nothing) = False Then
             J001119.Text = 0
             If flg = False Then
                 flg = True
@@ -961,7 +961,7 @@ Partial Public Class J04画
         J001219.Text = cm.StrCut(J001219.Text, J001219.MaxLength)   '女子定員
         J001319.Text = cm.StrCut(J001319.Text, J001319.MaxLength)   '定員充足率
         J001419.Text = StrConv(J001419.Text, VbStrConv.Narrow)
-        If IsNumeric(J001419.Text) = False Then
+        If Decimal.TryParse(J001419.Text, Nothing) = False Then
             J001419.Text = 0
             If flg = False Then
                 flg = True
@@ -973,7 +973,7 @@ Partial Public Class J04画
 
         J001519.Text = cm.StrCut(J001519.Text, J001519.MaxLength)   '志願倍率
         J001619.Text = StrConv(J001619.Text, VbStrConv.Narrow)
-        If IsNumeric(J001619.Text) = False Then
+        If Decimal.TryParse(J001619.Text, Nothing) = False Then
             J001619.Text = 0
             If flg = False Then
                 flg = True
@@ -984,7 +984,7 @@ Partial Public Class J04画
         End If
 
         J001819.Text = StrConv(J001819.Text, VbStrConv.Narrow)
-        If IsNumeric(J001819.Text) = False Then
+        If Decimal.TryParse(J001819.Text, Nothing) = False Then
             J001819.Text = 0
             If flg = False Then
                 flg = True
@@ -999,7 +999,7 @@ Partial Public Class J04画
         ' all passed.
         J001020.Text = cm.StrCut(J001020.Text, J001020.MaxLength)  '男子定員
         J001120.Text = StrConv(J001120.Text, VbStrConv.Narrow)
-        If IsNumeric(J001120.Text) = False Then
+        If Decimal.TryParse(J001120.Text, Nothing) = False Then
             J001120.Text = 0
             If flg = False Then
                 flg = True
@@ -1012,7 +1012,7 @@ Partial Public Class J04画
         J001220.Text = cm.StrCut(J001220.Text, J001220.MaxLength)   '女子定員
         J001320.Text = cm.StrCut(J001320.Text, J001320.MaxLength)   '定員充足率
         J001420.Text = StrConv(J001420.Text, VbStrConv.Narrow)
-        If IsNumeric(J001420.Text) = False Then
+        If Decimal.TryParse(J001420.Text, Nothing) = False Then
             J001420.Text = 0
             If flg = False Then
                 flg = True
@@ -1024,7 +1024,7 @@ Partial Public Class J04画
 
         J001520.Text = cm.StrCut(J001520.Text, J001520.MaxLength)   '志願倍率
         J001620.Text = StrConv(J001620.Text, VbStrConv.Narrow)
-        If IsNumeric(J001620.Text) = False Then
+        If Decimal.TryParse(J001620.Text, Nothing) = False Then
             J001620.Text = 0
             If flg = False Then
                 flg = True
@@ -1035,7 +1035,7 @@ Partial Public Class J04画
         End If
 
         J001820.Text = StrConv(J001820.Text, VbStrConv.Narrow)
-        If IsNumeric(J001820.Text) = False Then
+        If Decimal.TryParse(J001820.Text, Nothing) = False Then
             J001820.Text = 0
             If flg = False Then
                 flg = True
@@ -1050,7 +1050,7 @@ Partial Public Class J04画
         J0210.Text = StrConv(J0210.Text, VbStrConv.Narrow)
         ' J0210 is checked after all 20 rows, so it takes the focus only when every row field
         ' passed.
-        If IsNumeric(J0210.Text) = False Then
+        If Decimal.TryParse(J0210.Text, Nothing) = False Then
             J0210.Text = 0
             If flg = False Then
                 flg = True

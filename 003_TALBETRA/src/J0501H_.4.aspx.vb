@@ -31,7 +31,7 @@ Partial Public Class J0501H画
         ' The width conversion on the line above must run before this test, so that full-width
         ' digits count as numbers. An empty field fails here and is treated as invalid, just like
         ' text that is not a number.
-        If IsNumeric(J0012.Text) = False Then
+        If Decimal.TryParse(J0012.Text, Nothing) = False Then
             ' The Integer 0 is stored as the text "0", so an invalid field still holds a parseable
             ' value afterwards and passes on the next check.
             J0012.Text = 0 '代入
@@ -53,7 +53,7 @@ Partial Public Class J0501H画
         ' Same three steps as the block above, in the same order: narrow the width, test, then
         ' reset to 0 or format.
         J0022.Text = StrConv(J0022.Text, VbStrConv.Narrow)
-        If IsNumeric(J0022.Text) = False Then
+        If Decimal.TryParse(J0022.Text, Nothing) = False Then
             J0022.Text = 0 '代入
             If FC = False Then
                 FC = True
@@ -63,7 +63,7 @@ Partial Public Class J0501H画
             J0022.Text = String.Format("{0:###,###,###,##0}", CDec(J0022.Text))
         End If
         J0032.Text = StrConv(J0032.Text, VbStrConv.Narrow)
-        If IsNumeric(J0032.Text) = False Then
+        If Decimal.TryParse(J0032.Text, Nothing) = False Then
             J0032.Text = 0 '代入
             If FC = False Then
                 FC = True
@@ -73,7 +73,7 @@ Partial Public Class J0501H画
             J0032.Text = String.Format("{0:###,###,###,##0}", CDec(J0032.Text))
         End If
         J0042.Text = StrConv(J0042.Text, VbStrConv.Narrow)
-        If IsNumeric(J0042.Text) = False Then
+        If Decimal.TryParse(J0042.Text, Nothing) = False Then
             J0042.Text = 0 '代入
             If FC = False Then
                 FC = True
@@ -83,7 +83,7 @@ Partial Public Class J0501H画
             J0042.Text = String.Format("{0:###,###,###,##0}", CDec(J0042.Text))
         End If
         J0071.Text = StrConv(J0071.Text, VbStrConv.Narrow)
-        If IsNumeric(J0071.Text) = False Then
+        If Decimal.TryParse(J0071.Text, Nothing) = False Then
             J0071.Text = 0 '代入
             If FC = False Then
                 FC = True
@@ -93,7 +93,7 @@ Partial Public Class J0501H画
             J0071.Text = String.Format("{0:###,###,###,##0}", CDec(J0071.Text))
         End If
         J0072.Text = StrConv(J0072.Text, VbStrConv.Narrow)
-        If IsNumeric(J0072.Text) = False Then
+        If Decimal.TryParse(J0072.Text, Nothing) = False Then
             J0072.Text = 0 '代入
             If FC = False Then
                 FC = True
@@ -103,7 +103,7 @@ Partial Public Class J0501H画
             J0072.Text = String.Format("{0:###,###,###,##0}", CDec(J0072.Text))
         End If
         J0076.Text = StrConv(J0076.Text, VbStrConv.Narrow)
-        If IsNumeric(J0076.Text) = False Then
+        If Decimal.TryParse(J0076.Text, Nothing) = False Then
             J0076.Text = 0 '代入
             If FC = False Then
                 FC = True
@@ -113,7 +113,7 @@ Partial Public Class J0501H画
             J0076.Text = String.Format("{0:###,###,###,##0}", CDec(J0076.Text))
         End If
         J0081.Text = StrConv(J0081.Text, VbStrConv.Narrow)
-        If IsNumeric(J0081.Text) = False Then
+        If Decimal.TryParse(J0081.Text, Nothing) = False Then
             J0081.Text = 0 '代入
             If FC = False Then
                 FC = True
@@ -123,7 +123,7 @@ Partial Public Class J0501H画
             J0081.Text = String.Format("{0:###,###,###,##0}", CDec(J0081.Text))
         End If
         J0082.Text = StrConv(J0082.Text, VbStrConv.Narrow)
-        If IsNumeric(J0082.Text) = False Then
+        If Decimal.TryParse(J0082.Text, Nothing) = False Then
             J0082.Text = 0 '代入
             If FC = False Then
                 FC = True
@@ -133,7 +133,7 @@ Partial Public Class J0501H画
             J0082.Text = String.Format("{0:###,###,###,##0}", CDec(J0082.Text))
         End If
         J0086.Text = StrConv(J0086.Text, VbStrConv.Narrow)
-        If IsNumeric(J0086.Text) = False Then
+        If Decimal.TryParse(J0086.Text, Nothing) = False Then
             J0086.Text = 0 '代入
             If FC = False Then
                 FC = True
@@ -143,7 +143,7 @@ Partial Public Class J0501H画
             J0086.Text = String.Format("{0:###,###,###,##0}", CDec(J0086.Text))
         End If
         J0091.Text = StrConv(J0091.Text, VbStrConv.Narrow)
-        If IsNumeric(J0091.Text) = False Then
+        If Decimal.TryParse(J0091.Text, Nothing) = False Then
             J0091.Text = 0 '代入
             If FC = False Then
                 FC = True
@@ -153,7 +153,7 @@ Partial Public Class J0501H画
             J0091.Text = String.Format("{0:###,###,###,##0}", CDec(J0091.Text))
         End If
         J0092.Text = StrConv(J0092.Text, VbStrConv.Narrow)
-        If IsNumeric(J0092.Text) = False Then
+        If Decimal.TryParse(J0092.Text, Nothing) = False Then
             J0092.Text = 0 '代入
             If FC = False Then
                 FC = True
@@ -163,7 +163,7 @@ Partial Public Class J0501H画
             J0092.Text = String.Format("{0:###,###,###,##0}", CDec(J0092.Text))
         End If
         J0096.Text = StrConv(J0096.Text, VbStrConv.Narrow)
-        If IsNumeric(J0096.Text) = False Then
+        If Decimal.TryParse(J0096.Text, Nothing) = False Then
             J0096.Text = 0 '代入
             If FC = False Then
                 FC = True
@@ -173,7 +173,7 @@ Partial Public Class J0501H画
             J0096.Text = String.Format("{0:###,###,###,##0}", CDec(J0096.Text))
         End If
         J0101.Text = StrConv(J0101.Text, VbStrConv.Narrow)
-        If IsNumeric(J0101.Text) = False Then
+        If Decimal.TryParse(J0101.Text, Nothing) = False Then
             J0101.Text = 0 '代入
             If FC = False Then
                 FC = True
@@ -183,7 +183,7 @@ Partial Public Class J0501H画
             J0101.Text = String.Format("{0:###,###,###,##0}", CDec(J0101.Text))
         End If
         J0102.Text = StrConv(J0102.Text, VbStrConv.Narrow)
-        If IsNumeric(J0102.Text) = False Then
+        If Decimal.TryParse(J0102.Text, Nothing) = False Then
             J0102.Text = 0 '代入
             If FC = False Then
                 FC = True
@@ -193,7 +193,7 @@ Partial Public Class J0501H画
             J0102.Text = String.Format("{0:###,###,###,##0}", CDec(J0102.Text))
         End If
         J0106.Text = StrConv(J0106.Text, VbStrConv.Narrow)
-        If IsNumeric(J0106.Text) = False Then
+        If Decimal.TryParse(J0106.Text, Nothing) = False Then
             J0106.Text = 0 '代入
             If FC = False Then
                 FC = True
@@ -203,7 +203,7 @@ Partial Public Class J0501H画
             J0106.Text = String.Format("{0:###,###,###,##0}", CDec(J0106.Text))
         End If
         J0111.Text = StrConv(J0111.Text, VbStrConv.Narrow)
-        If IsNumeric(J0111.Text) = False Then
+        If Decimal.TryParse(J0111.Text, Nothing) = False Then
             J0111.Text = 0 '代入
             If FC = False Then
                 FC = True
@@ -213,7 +213,7 @@ Partial Public Class J0501H画
             J0111.Text = String.Format("{0:###,###,###,##0}", CDec(J0111.Text))
         End If
         J0112.Text = StrConv(J0112.Text, VbStrConv.Narrow)
-        If IsNumeric(J0112.Text) = False Then
+        If Decimal.TryParse(J0112.Text, Nothing) = False Then
             J0112.Text = 0 '代入
             If FC = False Then
                 FC = True
@@ -223,7 +223,7 @@ Partial Public Class J0501H画
             J0112.Text = String.Format("{0:###,###,###,##0}", CDec(J0112.Text))
         End If
         J0113.Text = StrConv(J0113.Text, VbStrConv.Narrow)
-        If IsNumeric(J0113.Text) = False Then
+        If Decimal.TryParse(J0113.Text, Nothing) = False Then
             J0113.Text = 0 '代入
             If FC = False Then
                 FC = True
@@ -233,7 +233,7 @@ Partial Public Class J0501H画
             J0113.Text = String.Format("{0:###,###,###,##0}", CDec(J0113.Text))
         End If
         J0114.Text = StrConv(J0114.Text, VbStrConv.Narrow)
-        If IsNumeric(J0114.Text) = False Then
+        If Decimal.TryParse(J0114.Text, Nothing) = False Then
             J0114.Text = 0 '代入
             If FC = False Then
                 FC = True
@@ -243,7 +243,7 @@ Partial Public Class J0501H画
             J0114.Text = String.Format("{0:###,###,###,##0}", CDec(J0114.Text))
         End If
         J0115.Text = StrConv(J0115.Text, VbStrConv.Narrow)
-        If IsNumeric(J0115.Text) = False Then
+        If Decimal.TryParse(J0115.Text, Nothing) = False Then
             J0115.Text = 0 '代入
             If FC = False Then
                 FC = True
@@ -253,7 +253,7 @@ Partial Public Class J0501H画
             J0115.Text = String.Format("{0:###,###,###,##0}", CDec(J0115.Text))
         End If
         J0121.Text = StrConv(J0121.Text, VbStrConv.Narrow)
-        If IsNumeric(J0121.Text) = False Then
+        If Decimal.TryParse(J0121.Text, Nothing) = False Then
             J0121.Text = 0 '代入
             If FC = False Then
                 FC = True
@@ -263,7 +263,7 @@ Partial Public Class J0501H画
             J0121.Text = String.Format("{0:###,###,###,##0}", CDec(J0121.Text))
         End If
         J0122.Text = StrConv(J0122.Text, VbStrConv.Narrow)
-        If IsNumeric(J0122.Text) = False Then
+        If Decimal.TryParse(J0122.Text, Nothing) = False Then
             J0122.Text = 0 '代入
             If FC = False Then
                 FC = True
@@ -273,7 +273,7 @@ Partial Public Class J0501H画
             J0122.Text = String.Format("{0:###,###,###,##0}", CDec(J0122.Text))
         End If
         J0123.Text = StrConv(J0123.Text, VbStrConv.Narrow)
-        If IsNumeric(J0123.Text) = False Then
+        If Decimal.TryParse(J0123.Text, Nothing) = False Then
             J0123.Text = 0 '代入
             If FC = False Then
                 FC = True
@@ -283,7 +283,7 @@ Partial Public Class J0501H画
             J0123.Text = String.Format("{0:###,###,###,##0}", CDec(J0123.Text))
         End If
         J0124.Text = StrConv(J0124.Text, VbStrConv.Narrow)
-        If IsNumeric(J0124.Text) = False Then
+        If Decimal.TryParse(J0124.Text, Nothing) = False Then
             J0124.Text = 0 '代入
             If FC = False Then
                 FC = True
@@ -293,7 +293,7 @@ Partial Public Class J0501H画
             J0124.Text = String.Format("{0:###,###,###,##0}", CDec(J0124.Text))
         End If
         J0125.Text = StrConv(J0125.Text, VbStrConv.Narrow)
-        If IsNumeric(J0125.Text) = False Then
+        If Decimal.TryParse(J0125.Text, Nothing) = False Then
             J0125.Text = 0 '代入
             If FC = False Then
                 FC = True
@@ -303,7 +303,7 @@ Partial Public Class J0501H画
             J0125.Text = String.Format("{0:###,###,###,##0}", CDec(J0125.Text))
         End If
         J0132.Text = StrConv(J0132.Text, VbStrConv.Narrow)
-        If IsNumeric(J0132.Text) = False Then
+        If Decimal.TryParse(J0132.Text, Nothing) = False Then
             J0132.Text = 0 '代入
             If FC = False Then
                 FC = True
@@ -313,7 +313,7 @@ Partial Public Class J0501H画
             J0132.Text = String.Format("{0:###,###,###,##0}", CDec(J0132.Text))
         End If
         J0142.Text = StrConv(J0142.Text, VbStrConv.Narrow)
-        If IsNumeric(J0142.Text) = False Then
+        If Decimal.TryParse(J0142.Text, Nothing) = False Then
             J0142.Text = 0 '代入
             If FC = False Then
                 FC = True
@@ -323,7 +323,7 @@ Partial Public Class J0501H画
             J0142.Text = String.Format("{0:###,###,###,##0}", CDec(J0142.Text))
         End If
         J0171.Text = StrConv(J0171.Text, VbStrConv.Narrow)
-        If IsNumeric(J0171.Text) = False Then
+        If Decimal.TryParse(J0171.Text, Nothing) = False Then
             J0171.Text = 0 '代入
             If FC = False Then
                 FC = True
@@ -333,7 +333,7 @@ Partial Public Class J0501H画
             J0171.Text = String.Format("{0:###,###,###,##0}", CDec(J0171.Text))
         End If
         J0172.Text = StrConv(J0172.Text, VbStrConv.Narrow)
-        If IsNumeric(J0172.Text) = False Then
+        If Decimal.TryParse(J0172.Text, Nothing) = False Then
             J0172.Text = 0 '代入
             If FC = False Then
                 FC = True
@@ -343,7 +343,7 @@ Partial Public Class J0501H画
             J0172.Text = String.Format("{0:###,###,###,##0}", CDec(J0172.Text))
         End If
         J0174.Text = StrConv(J0174.Text, VbStrConv.Narrow)
-        If IsNumeric(J0174.Text) = False Then
+        If Decimal.TryParse(J0174.Text, Nothing) = False Then
             J0174.Text = 0 '代入
             If FC = False Then
                 FC = True
@@ -353,7 +353,7 @@ Partial Public Class J0501H画
             J0174.Text = String.Format("{0:###,###,###,##0}", CDec(J0174.Text))
         End If
         J0175.Text = StrConv(J0175.Text, VbStrConv.Narrow)
-        If IsNumeric(J0175.Text) = False Then
+        If Decimal.TryParse(J0175.Text, Nothing) = False Then
             J0175.Text = 0 '代入
             If FC = False Then
                 FC = True
@@ -363,7 +363,7 @@ Partial Public Class J0501H画
             J0175.Text = String.Format("{0:###,###,###,##0}", CDec(J0175.Text))
         End If
         J0181.Text = StrConv(J0181.Text, VbStrConv.Narrow)
-        If IsNumeric(J0181.Text) = False Then
+        If Decimal.TryParse(J0181.Text, Nothing) = False Then
             J0181.Text = 0 '代入
             If FC = False Then
                 FC = True
@@ -373,7 +373,7 @@ Partial Public Class J0501H画
             J0181.Text = String.Format("{0:###,###,###,##0}", CDec(J0181.Text))
         End If
         J0182.Text = StrConv(J0182.Text, VbStrConv.Narrow)
-        If IsNumeric(J0182.Text) = False Then
+        If Decimal.TryParse(J0182.Text, Nothing) = False Then
             J0182.Text = 0 '代入
             If FC = False Then
                 FC = True
@@ -383,7 +383,7 @@ Partial Public Class J0501H画
             J0182.Text = String.Format("{0:###,###,###,##0}", CDec(J0182.Text))
         End If
         J0184.Text = StrConv(J0184.Text, VbStrConv.Narrow)
-        If IsNumeric(J0184.Text) = False Then
+        If Decimal.TryParse(J0184.Text, Nothing) = False Then
             J0184.Text = 0 '代入
             If FC = False Then
                 FC = True
@@ -393,7 +393,7 @@ Partial Public Class J0501H画
             J0184.Text = String.Format("{0:###,###,###,##0}", CDec(J0184.Text))
         End If
         J0185.Text = StrConv(J0185.Text, VbStrConv.Narrow)
-        If IsNumeric(J0185.Text) = False Then
+        If Decimal.TryParse(J0185.Text, Nothing) = False Then
             J0185.Text = 0 '代入
             If FC = False Then
                 FC = True
@@ -403,7 +403,7 @@ Partial Public Class J0501H画
             J0185.Text = String.Format("{0:###,###,###,##0}", CDec(J0185.Text))
         End If
         J0191.Text = StrConv(J0191.Text, VbStrConv.Narrow)
-        If IsNumeric(J0191.Text) = False Then
+        If Decimal.TryParse(J0191.Text, Nothing) = False Then
             J0191.Text = 0 '代入
             If FC = False Then
                 FC = True
@@ -413,7 +413,7 @@ Partial Public Class J0501H画
             J0191.Text = String.Format("{0:###,###,###,##0}", CDec(J0191.Text))
         End If
         J0192.Text = StrConv(J0192.Text, VbStrConv.Narrow)
-        If IsNumeric(J0192.Text) = False Then
+        If Decimal.TryParse(J0192.Text, Nothing) = False Then
             J0192.Text = 0 '代入
             If FC = False Then
                 FC = True
@@ -423,7 +423,7 @@ Partial Public Class J0501H画
             J0192.Text = String.Format("{0:###,###,###,##0}", CDec(J0192.Text))
         End If
         J0194.Text = StrConv(J0194.Text, VbStrConv.Narrow)
-        If IsNumeric(J0194.Text) = False Then
+        If Decimal.TryParse(J0194.Text, Nothing) = False Then
             J0194.Text = 0 '代入
             If FC = False Then
                 FC = True
@@ -433,7 +433,7 @@ Partial Public Class J0501H画
             J0194.Text = String.Format("{0:###,###,###,##0}", CDec(J0194.Text))
         End If
         J0195.Text = StrConv(J0195.Text, VbStrConv.Narrow)
-        If IsNumeric(J0195.Text) = False Then
+        If Decimal.TryParse(J0195.Text, Nothing) = False Then
             J0195.Text = 0 '代入
             If FC = False Then
                 FC = True
@@ -443,7 +443,7 @@ Partial Public Class J0501H画
             J0195.Text = String.Format("{0:###,###,###,##0}", CDec(J0195.Text))
         End If
         J0201.Text = StrConv(J0201.Text, VbStrConv.Narrow)
-        If IsNumeric(J0201.Text) = False Then
+        If Decimal.TryParse(J0201.Text, Nothing) = False Then
             J0201.Text = 0 '代入
             If FC = False Then
                 FC = True
@@ -453,7 +453,7 @@ Partial Public Class J0501H画
             J0201.Text = String.Format("{0:###,###,###,##0}", CDec(J0201.Text))
         End If
         J0202.Text = StrConv(J0202.Text, VbStrConv.Narrow)
-        If IsNumeric(J0202.Text) = False Then
+        If Decimal.TryParse(J0202.Text, Nothing) = False Then
             J0202.Text = 0 '代入
             If FC = False Then
                 FC = True
@@ -463,7 +463,7 @@ Partial Public Class J0501H画
             J0202.Text = String.Format("{0:###,###,###,##0}", CDec(J0202.Text))
         End If
         J0204.Text = StrConv(J0204.Text, VbStrConv.Narrow)
-        If IsNumeric(J0204.Text) = False Then
+        If Decimal.TryParse(J0204.Text, Nothing) = False Then
             J0204.Text = 0 '代入
             If FC = False Then
                 FC = True
@@ -475,7 +475,7 @@ Partial Public Class J0501H画
         ' This is the last field checked. A field here only receives focus if every field above it
         ' is valid.
         J0205.Text = StrConv(J0205.Text, VbStrConv.Narrow)
-        If IsNumeric(J0205.Text) = False Then
+        If Decimal.TryParse(J0205.Text, Nothing) = False Then
             J0205.Text = 0 '代入
             If FC = False Then
                 FC = True

@@ -25,8 +25,8 @@ Partial Public Class J0501画
         '宿泊料 外国　臨時職員_01_一般旅費4-1-1
         J0071.Text = StrConv(J0071.Text, VbStrConv.Narrow)
         ' The narrowing above turns full-width digits and commas into half-width ones, so input
-        ' typed in full-width still passes IsNumeric.
-        If IsNumeric(J0071.Text) = False Then
+        ' typed in full-width still passes Decimal.TryParse.
+        If Decimal.TryParse(J0071.Text, Nothing) = False Then
             ' A non-numeric entry is replaced with "0", so the later Decimal.Parse in
             ' Sql_Update_Set_01 does not fail on this field. The error message still stops the
             ' save.
@@ -43,7 +43,7 @@ Partial Public Class J0501画
 
         '宿泊料 外国　臨時職員_02_一般旅費4-1-1
         J0076.Text = StrConv(J0076.Text, VbStrConv.Narrow)
-        If IsNumeric(J0076.Text) = False Then
+        If Decimal.TryParse(J0076.Text, Nothing) = False Then
             J0076.Text = 0
             If errF = False Then
                 errF = True
@@ -55,7 +55,7 @@ Partial Public Class J0501画
 
         '定型／区域内 外国　常勤職員_01_経理応援職員等派遣旅費3-5_（3-7）
         J0081.Text = StrConv(J0081.Text, VbStrConv.Narrow)
-        If IsNumeric(J0081.Text) = False Then
+        If Decimal.TryParse(J0081.Text, Nothing) = False Then
             J0081.Text = 0
             If errF = False Then
                 errF = True
@@ -67,7 +67,7 @@ Partial Public Class J0501画
 
         '定型／区域内 外国　臨時職員_02_経理応援職員等派遣旅費3-5_（3-7）
         J0086.Text = StrConv(J0086.Text, VbStrConv.Narrow)
-        If IsNumeric(J0086.Text) = False Then
+        If Decimal.TryParse(J0086.Text, Nothing) = False Then
             J0086.Text = 0
             If errF = False Then
                 errF = True
@@ -79,7 +79,7 @@ Partial Public Class J0501画
 
         '定型／区域内 外国　常勤職員_01_指導教育活動旅費3-6_（3-8）
         J0091.Text = StrConv(J0091.Text, VbStrConv.Narrow)
-        If IsNumeric(J0091.Text) = False Then
+        If Decimal.TryParse(J0091.Text, Nothing) = False Then
             J0091.Text = 0
             If errF = False Then
                 errF = True
@@ -91,7 +91,7 @@ Partial Public Class J0501画
 
         '定型／区域内 外国　臨時職員_02_指導教育活動旅費3-6_（3-8）
         J0096.Text = StrConv(J0096.Text, VbStrConv.Narrow)
-        If IsNumeric(J0096.Text) = False Then
+        If Decimal.TryParse(J0096.Text, Nothing) = False Then
             J0096.Text = 0
             If errF = False Then
                 errF = True
@@ -103,7 +103,7 @@ Partial Public Class J0501画
 
         '定型／区域内 外国　常勤職員_01_合同職員研修旅費3-7_（3-9）
         J0101.Text = StrConv(J0101.Text, VbStrConv.Narrow)
-        If IsNumeric(J0101.Text) = False Then
+        If Decimal.TryParse(J0101.Text, Nothing) = False Then
             J0101.Text = 0
             If errF = False Then
                 errF = True
@@ -115,7 +115,7 @@ Partial Public Class J0501画
 
         '定型／区域内 外国　臨時職員_02_合同職員研修旅費3-7_（3-9）
         J0106.Text = StrConv(J0106.Text, VbStrConv.Narrow)
-        If IsNumeric(J0106.Text) = False Then
+        If Decimal.TryParse(J0106.Text, Nothing) = False Then
             J0106.Text = 0
             If errF = False Then
                 errF = True
@@ -131,7 +131,7 @@ Partial Public Class J0501画
 
         '宿泊料 内国　常勤職員_02_一般旅費4-1-1
         J0171.Text = StrConv(J0171.Text, VbStrConv.Narrow)
-        If IsNumeric(J0171.Text) = False Then
+        If Decimal.TryParse(J0171.Text, Nothing) = False Then
             J0171.Text = 0
             If errF = False Then
                 errF = True
@@ -143,7 +143,7 @@ Partial Public Class J0501画
 
         '宿泊料 内国　臨時職員_11_一般旅費4-1-1
         J0174.Text = StrConv(J0174.Text, VbStrConv.Narrow)
-        If IsNumeric(J0174.Text) = False Then
+        If Decimal.TryParse(J0174.Text, Nothing) = False Then
             J0174.Text = 0
             If errF = False Then
                 errF = True
@@ -155,7 +155,7 @@ Partial Public Class J0501画
 
         '宿泊料 内国　臨時職員_12_一般旅費4-1-1
         J0175.Text = StrConv(J0175.Text, VbStrConv.Narrow)
-        If IsNumeric(J0175.Text) = False Then
+        If Decimal.TryParse(J0175.Text, Nothing) = False Then
             J0175.Text = 0
             If errF = False Then
                 errF = True
@@ -167,7 +167,7 @@ Partial Public Class J0501画
 
         '定型／区域内 内国　常勤職員_02_経理応援職員等派遣旅費3-5_（3-7）
         J0181.Text = StrConv(J0181.Text, VbStrConv.Narrow)
-        If IsNumeric(J0181.Text) = False Then
+        If Decimal.TryParse(J0181.Text, Nothing) = False Then
             J0181.Text = 0
             If errF = False Then
                 errF = True
@@ -179,7 +179,7 @@ Partial Public Class J0501画
 
         '定型／区域内 内国　臨時職員_11_経理応援職員等派遣旅費3-5_（3-7）
         J0184.Text = StrConv(J0184.Text, VbStrConv.Narrow)
-        If IsNumeric(J0184.Text) = False Then
+        If Decimal.TryParse(J0184.Text, Nothing) = False Then
             J0184.Text = 0
             If errF = False Then
                 errF = True
@@ -191,7 +191,7 @@ Partial Public Class J0501画
 
         '定型／区域内 内国　臨時職員_12_経理応援職員等派遣旅費3-5_（3-7）
         J0185.Text = StrConv(J0185.Text, VbStrConv.Narrow)
-        If IsNumeric(J0185.Text) = False Then
+        If Decimal.TryParse(J0185.Text, Nothing) = False Then
             J0185.Text = 0
             If errF = False Then
                 errF = True
@@ -203,7 +203,7 @@ Partial Public Class J0501画
 
         '定型／区域内 内国　常勤職員_02_指導教育活動旅費3-6_（3-8）
         J0191.Text = StrConv(J0191.Text, VbStrConv.Narrow)
-        If IsNumeric(J0191.Text) = False Then
+        If Decimal.TryParse(J0191.Text, Nothing) = False Then
             J0191.Text = 0
             If errF = False Then
                 errF = True
@@ -215,7 +215,7 @@ Partial Public Class J0501画
 
         '定型／区域内 内国　臨時職員_11_指導教育活動旅費3-6_（3-8）
         J0194.Text = StrConv(J0194.Text, VbStrConv.Narrow)
-        If IsNumeric(J0194.Text) = False Then
+        If Decimal.TryParse(J0194.Text, Nothing) = False Then
             J0194.Text = 0
             If errF = False Then
                 errF = True
@@ -227,7 +227,7 @@ Partial Public Class J0501画
 
         '定型／区域内 内国　臨時職員_12_指導教育活動旅費3-6_（3-8）
         J0195.Text = StrConv(J0195.Text, VbStrConv.Narrow)
-        If IsNumeric(J0195.Text) = False Then
+        If Decimal.TryParse(J0195.Text, Nothing) = False Then
             J0195.Text = 0
             If errF = False Then
                 errF = True
@@ -239,7 +239,7 @@ Partial Public Class J0501画
 
         '定型／区域内 内国　常勤職員_02_合同職員研修旅費3-7_（3-9）
         J0201.Text = StrConv(J0201.Text, VbStrConv.Narrow)
-        If IsNumeric(J0201.Text) = False Then
+        If Decimal.TryParse(J0201.Text, Nothing) = False Then
             J0201.Text = 0
             If errF = False Then
                 errF = True
@@ -251,7 +251,7 @@ Partial Public Class J0501画
 
         '定型／区域内 内国　臨時職員_11_合同職員研修旅費3-7_（3-9）
         J0204.Text = StrConv(J0204.Text, VbStrConv.Narrow)
-        If IsNumeric(J0204.Text) = False Then
+        If Decimal.TryParse(J0204.Text, Nothing) = False Then
             J0204.Text = 0
             If errF = False Then
                 errF = True
@@ -263,7 +263,7 @@ Partial Public Class J0501画
 
         '定型／区域内 内国　臨時職員_12_合同職員研修旅費3-7_（3-9）
         J0205.Text = StrConv(J0205.Text, VbStrConv.Narrow)
-        If IsNumeric(J0205.Text) = False Then
+        If Decimal.TryParse(J0205.Text, Nothing) = False Then
             J0205.Text = 0
             If errF = False Then
                 errF = True

@@ -577,7 +577,7 @@ Public Class J0502H画
         ' StrConv Narrow turns full-width digits into half-width before the test, so "１２３" is
         ' accepted as 123.
         J0012.Text = StrConv(J0012.Text, VbStrConv.Narrow, 0)                  ''--合計
-        If Not IsNumeric(J0012.Text) Then
+        If Not Decimal.TryParse(J0012.Text, Nothing) Then
             ' An invalid entry is replaced by 0, and only the first invalid box receives focus.
             ' Nothing is saved while val is True.
             J0012.Text = 0
@@ -592,7 +592,7 @@ Public Class J0502H画
         End If
         '-- 事業所別実施者数 
         J0022.Text = StrConv(J0022.Text, VbStrConv.Narrow, 0)                  ''--合計
-        If Not IsNumeric(J0022.Text) Then
+        If Not Decimal.TryParse(J0022.Text, Nothing) Then
             J0022.Text = 0
             If val = False Then
                 val = True
@@ -604,7 +604,7 @@ Public Class J0502H画
 
         '-- 事業所別実施者数 
         J0032.Text = StrConv(J0032.Text, VbStrConv.Narrow, 0)                  ''--合計
-        If Not IsNumeric(J0032.Text) Then
+        If Not Decimal.TryParse(J0032.Text, Nothing) Then
             J0032.Text = 0
             If val = False Then
                 val = True
@@ -616,7 +616,7 @@ Public Class J0502H画
 
         '-- 事業所別実施者数 
         J0042.Text = StrConv(J0042.Text, VbStrConv.Narrow, 0)                  ''--合計
-        If Not IsNumeric(J0042.Text) Then
+        If Not Decimal.TryParse(J0042.Text, Nothing) Then
             J0042.Text = 0
             If val = False Then
                 val = True
@@ -629,7 +629,7 @@ Public Class J0502H画
 
         '-- 事業所別実施者数 
         J0071.Text = StrConv(J0071.Text, VbStrConv.Narrow, 0)                  ''--合計
-        If Not IsNumeric(J0071.Text) Then
+        If Not Decimal.TryParse(J0071.Text, Nothing) Then
             J0071.Text = 0
             If val = False Then
                 val = True
@@ -641,7 +641,7 @@ Public Class J0502H画
 
         '-- 事業所別実施者数 
         J0072.Text = StrConv(J0072.Text, VbStrConv.Narrow, 0)                  ''--合計
-        If Not IsNumeric(J0072.Text) Then
+        If Not Decimal.TryParse(J0072.Text, Nothing) Then
             J0072.Text = 0
             If val = False Then
                 val = True
@@ -653,7 +653,7 @@ Public Class J0502H画
 
         '-- 事業所別実施者数 
         J0076.Text = StrConv(J0076.Text, VbStrConv.Narrow, 0)                  ''--合計
-        If Not IsNumeric(J0076.Text) Then
+        If Not Decimal.TryParse(J0076.Text, Nothing) Then
             J0076.Text = 0
             If val = False Then
                 val = True
@@ -666,7 +666,7 @@ Public Class J0502H画
 
         '-- 事業所別実施者数 
         J0081.Text = StrConv(J0081.Text, VbStrConv.Narrow, 0)                  ''--合計
-        If Not IsNumeric(J0081.Text) Then
+        If Not Decimal.TryParse(J0081.Text, Nothing) Then
             J0081.Text = 0
             If val = False Then
                 val = True
@@ -678,7 +678,7 @@ Public Class J0502H画
 
         '-- 事業所別実施者数 
         J0082.Text = StrConv(J0082.Text, VbStrConv.Narrow, 0)                  ''--合計
-        If Not IsNumeric(J0082.Text) Then
+        If Not Decimal.TryParse(J0082.Text, Nothing) Then
             J0082.Text = 0
             If val = False Then
                 val = True
@@ -690,7 +690,7 @@ Public Class J0502H画
 
         '-- 事業所別実施者数 
         J0086.Text = StrConv(J0086.Text, VbStrConv.Narrow, 0)                  ''--合計
-        If Not IsNumeric(J0086.Text) Then
+        If Not Decimal.TryParse(J0086.Text, Nothing) Then
             J0086.Text = 0
             If val = False Then
                 val = True
@@ -703,7 +703,7 @@ Public Class J0502H画
 
         '-- 事業所別実施者数 
         J0091.Text = StrConv(J0091.Text, VbStrConv.Narrow, 0)                  ''--合計
-        If Not IsNumeric(J0091.Text) Then
+        If Not Decimal.TryParse(J0091.Text, Nothing) Then
             J0091.Text = 0
             If val = False Then
                 val = True
@@ -715,7 +715,7 @@ Public Class J0502H画
 
         '-- 事業所別実施者数 
         J0092.Text = StrConv(J0092.Text, VbStrConv.Narrow, 0)                  ''--合計
-        If Not IsNumeric(J0092.Text) Then
+        If Not Decimal.TryParse(J0092.Text, Nothing) Then
             J0092.Text = 0
             If val = False Then
                 val = True
@@ -727,7 +727,7 @@ Public Class J0502H画
 
         '-- 事業所別実施者数 
         J0096.Text = StrConv(J0096.Text, VbStrConv.Narrow, 0)                  ''--合計
-        If Not IsNumeric(J0096.Text) Then
+        If Not Decimal.TryParse(J0096.Text, Nothing) Then
             J0096.Text = 0
             If val = False Then
                 val = True
@@ -740,7 +740,7 @@ Public Class J0502H画
 
         '-- 事業所別実施者数 
         J0101.Text = StrConv(J0101.Text, VbStrConv.Narrow, 0)                  ''--合計
-        If Not IsNumeric(J0101.Text) Then
+        If Not Decimal.TryParse(J0101.Text, Nothing) Then
             J0101.Text = 0
             If val = False Then
                 val = True
@@ -752,7 +752,7 @@ Public Class J0502H画
 
         '-- 事業所別実施者数 
         J0102.Text = StrConv(J0102.Text, VbStrConv.Narrow, 0)                  ''--合計
-        If Not IsNumeric(J0102.Text) Then
+        If Not Decimal.TryParse(J0102.Text, Nothing) Then
             J0102.Text = 0
             If val = False Then
                 val = True
@@ -764,7 +764,7 @@ Public Class J0502H画
 
         '-- 事業所別実施者数 
         J0106.Text = StrConv(J0106.Text, VbStrConv.Narrow, 0)                  ''--合計
-        If Not IsNumeric(J0106.Text) Then
+        If Not Decimal.TryParse(J0106.Text, Nothing) Then
             J0106.Text = 0
             If val = False Then
                 val = True

@@ -542,7 +542,7 @@ Public Class J0502画
         J0071.Text = StrConv(J0071.Text, vbNarrow, 0)
         ' Every box is still processed after a failure, so each bad one is reset, not just the
         ' first.
-        If Not (IsNumeric(J0071.Text)) Then
+        If Not (Decimal.TryParse(J0071.Text, Nothing)) Then
             J0071.Text = CStr(0)
             If ErrFLG = False Then
                 ErrFLG = True
@@ -553,7 +553,7 @@ Public Class J0502画
         End If
         '
         J0076.Text = StrConv(J0076.Text, vbNarrow, 0)
-        If Not (IsNumeric(J0076.Text)) Then
+        If Not (Decimal.TryParse(J0076.Text, Nothing)) Then
             J0076.Text = CStr(0)
             If ErrFLG = False Then
                 ErrFLG = True
@@ -564,7 +564,7 @@ Public Class J0502画
         End If
         '
         J0081.Text = StrConv(J0081.Text, vbNarrow, 0)
-        If Not (IsNumeric(J0081.Text)) Then
+        If Not (Decimal.TryParse(J0081.Text, Nothing)) Then
             J0081.Text = CStr(0)
             If ErrFLG = False Then
                 ErrFLG = True
@@ -575,7 +575,7 @@ Public Class J0502画
         End If
         '
         J0086.Text = StrConv(J0086.Text, vbNarrow, 0)
-        If Not (IsNumeric(J0086.Text)) Then
+        If Not (Decimal.TryParse(J0086.Text, Nothing)) Then
             J0086.Text = CStr(0)
             If ErrFLG = False Then
                 ErrFLG = True
@@ -586,7 +586,7 @@ Public Class J0502画
         End If
         '
         J0091.Text = StrConv(J0091.Text, vbNarrow, 0)
-        If Not (IsNumeric(J0091.Text)) Then
+        If Not (Decimal.TryParse(J0091.Text, Nothing)) Then
             J0091.Text = CStr(0)
             If ErrFLG = False Then
                 ErrFLG = True
@@ -597,7 +597,7 @@ Public Class J0502画
         End If
         '
         J0096.Text = StrConv(J0096.Text, vbNarrow, 0)
-        If Not (IsNumeric(J0096.Text)) Then
+        If Not (Decimal.TryParse(J0096.Text, Nothing)) Then
             J0096.Text = CStr(0)
             If ErrFLG = False Then
                 ErrFLG = True
@@ -608,7 +608,7 @@ Public Class J0502画
         End If
         '
         J0101.Text = StrConv(J0101.Text, vbNarrow, 0)
-        If Not (IsNumeric(J0101.Text)) Then
+        If Not (Decimal.TryParse(J0101.Text, Nothing)) Then
             J0101.Text = CStr(0)
             If ErrFLG = False Then
                 ErrFLG = True
@@ -619,7 +619,7 @@ Public Class J0502画
         End If
         '
         J0106.Text = StrConv(J0106.Text, vbNarrow, 0)
-        If Not (IsNumeric(J0106.Text)) Then
+        If Not (Decimal.TryParse(J0106.Text, Nothing)) Then
             J0106.Text = CStr(0)
             If ErrFLG = False Then
                 ErrFLG = True

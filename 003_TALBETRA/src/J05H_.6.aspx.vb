@@ -24,7 +24,7 @@ Partial Public Class J05H画
         ' Full-width digits, signs and commas have just been narrowed, so input typed in
         ' full-width is judged the same as half-width input. An empty box is not numeric, so it is
         ' reset to 0 and counts as an error rather than being skipped.
-        If IsNumeric(J0012.Text) = False Then
+        If Decimal.TryParse(J0012.Text, Nothing) = False Then
             ' The Integer 0 is converted implicitly to the string "0". The rejected entry is
             ' discarded, so the user sees 0 instead of what was typed.
             J0012.Text = 0
@@ -39,7 +39,7 @@ Partial Public Class J05H画
             ' places. For example, "1234567" becomes "1,234,567", "12.6" is rounded to "13", and 0
             ' stays "0" because of the final 0 placeholder. Negative numbers pass and keep their
             ' sign, so "-1500" gives "-1,500". Values longer than the pattern keep all their
-            ' digits and grouping, so 1234567890123 gives "1,234,567,890,123". IsNumeric and
+            ' digits and grouping, so 1234567890123 gives "1,234,567,890,123". Decimal.TryParse and
             ' Decimal.Parse both accept group separators, so text formatted on an earlier postback
             ' passes this check again unchanged. Parsing and formatting both use the current
             ' culture, so the separator characters follow the server's culture settings.
@@ -50,7 +50,7 @@ Partial Public Class J05H画
         ' Each block below repeats the same narrow, check, then reset-or-format steps for its own
         ' box. A new field needs its own block, placed where it should rank when focus picks the
         ' first failure.
-        If IsNumeric(J0022.Text) = False Then
+        If Decimal.TryParse(J0022.Text, Nothing) = False Then
             J0022.Text = 0
             If Err_flg = False Then
                 Err_flg = True
@@ -61,7 +61,7 @@ Partial Public Class J05H画
         End If
         '数値チェック（文字）
         J0032.Text = StrConv(J0032.Text, vbNarrow, 0)
-        If IsNumeric(J0032.Text) = False Then
+        If Decimal.TryParse(J0032.Text, Nothing) = False Then
             J0032.Text = 0
             If Err_flg = False Then
                 Err_flg = True
@@ -72,7 +72,7 @@ Partial Public Class J05H画
         End If
         '数値チェック（文字）
         J0042.Text = StrConv(J0042.Text, vbNarrow, 0)
-        If IsNumeric(J0042.Text) = False Then
+        If Decimal.TryParse(J0042.Text, Nothing) = False Then
             J0042.Text = 0
             If Err_flg = False Then
                 Err_flg = True
@@ -83,7 +83,7 @@ Partial Public Class J05H画
         End If
         '数値チェック（文字）
         J0071.Text = StrConv(J0071.Text, vbNarrow, 0)
-        If IsNumeric(J0071.Text) = False Then
+        If Decimal.TryParse(J0071.Text, Nothing) = False Then
             J0071.Text = 0
             If Err_flg = False Then
                 Err_flg = True
@@ -94,7 +94,7 @@ Partial Public Class J05H画
         End If
         '数値チェック（文字）
         J0072.Text = StrConv(J0072.Text, vbNarrow, 0)
-        If IsNumeric(J0072.Text) = False Then
+        If Decimal.TryParse(J0072.Text, Nothing) = False Then
             J0072.Text = 0
             If Err_flg = False Then
                 Err_flg = True
@@ -105,7 +105,7 @@ Partial Public Class J05H画
         End If
         '数値チェック（文字）
         J0076.Text = StrConv(J0076.Text, vbNarrow, 0)
-        If IsNumeric(J0076.Text) = False Then
+        If Decimal.TryParse(J0076.Text, Nothing) = False Then
             J0076.Text = 0
             If Err_flg = False Then
                 Err_flg = True
@@ -116,7 +116,7 @@ Partial Public Class J05H画
         End If
         '数値チェック（文字）
         J0081.Text = StrConv(J0081.Text, vbNarrow, 0)
-        If IsNumeric(J0081.Text) = False Then
+        If Decimal.TryParse(J0081.Text, Nothing) = False Then
             J0081.Text = 0
             If Err_flg = False Then
                 Err_flg = True
@@ -127,7 +127,7 @@ Partial Public Class J05H画
         End If
         '数値チェック（文字）
         J0082.Text = StrConv(J0082.Text, vbNarrow, 0)
-        If IsNumeric(J0082.Text) = False Then
+        If Decimal.TryParse(J0082.Text, Nothing) = False Then
             J0082.Text = 0
             If Err_flg = False Then
                 Err_flg = True
@@ -138,7 +138,7 @@ Partial Public Class J05H画
         End If
         '数値チェック（文字）
         J0086.Text = StrConv(J0086.Text, vbNarrow, 0)
-        If IsNumeric(J0086.Text) = False Then
+        If Decimal.TryParse(J0086.Text, Nothing) = False Then
             J0086.Text = 0
             If Err_flg = False Then
                 Err_flg = True
@@ -149,7 +149,7 @@ Partial Public Class J05H画
         End If
         '数値チェック（文字）
         J0091.Text = StrConv(J0091.Text, vbNarrow, 0)
-        If IsNumeric(J0091.Text) = False Then
+        If Decimal.TryParse(J0091.Text, Nothing) = False Then
             J0091.Text = 0
             If Err_flg = False Then
                 Err_flg = True
@@ -160,7 +160,7 @@ Partial Public Class J05H画
         End If
         '数値チェック（文字）
         J0092.Text = StrConv(J0092.Text, vbNarrow, 0)
-        If IsNumeric(J0092.Text) = False Then
+        If Decimal.TryParse(J0092.Text, Nothing) = False Then
             J0092.Text = 0
             If Err_flg = False Then
                 Err_flg = True
@@ -171,7 +171,7 @@ Partial Public Class J05H画
         End If
         '数値チェック（文字）
         J0096.Text = StrConv(J0096.Text, vbNarrow, 0)
-        If IsNumeric(J0096.Text) = False Then
+        If Decimal.TryParse(J0096.Text, Nothing) = False Then
             J0096.Text = 0
             If Err_flg = False Then
                 Err_flg = True
@@ -182,7 +182,7 @@ Partial Public Class J05H画
         End If
         '数値チェック（文字）
         J0101.Text = StrConv(J0101.Text, vbNarrow, 0)
-        If IsNumeric(J0101.Text) = False Then
+        If Decimal.TryParse(J0101.Text, Nothing) = False Then
             J0101.Text = 0
             If Err_flg = False Then
                 Err_flg = True
@@ -193,7 +193,7 @@ Partial Public Class J05H画
         End If
         '数値チェック（文字）
         J0102.Text = StrConv(J0102.Text, vbNarrow, 0)
-        If IsNumeric(J0102.Text) = False Then
+        If Decimal.TryParse(J0102.Text, Nothing) = False Then
             J0102.Text = 0
             If Err_flg = False Then
                 Err_flg = True
@@ -204,7 +204,7 @@ Partial Public Class J05H画
         End If
         '数値チェック（文字）
         J0106.Text = StrConv(J0106.Text, vbNarrow, 0)
-        If IsNumeric(J0106.Text) = False Then
+        If Decimal.TryParse(J0106.Text, Nothing) = False Then
             J0106.Text = 0
             If Err_flg = False Then
                 Err_flg = True
@@ -215,7 +215,7 @@ Partial Public Class J05H画
         End If
         '数値チェック（文字）
         J0111.Text = StrConv(J0111.Text, vbNarrow, 0)
-        If IsNumeric(J0111.Text) = False Then
+        If Decimal.TryParse(J0111.Text, Nothing) = False Then
             J0111.Text = 0
             If Err_flg = False Then
                 Err_flg = True
@@ -226,7 +226,7 @@ Partial Public Class J05H画
         End If
         '数値チェック（文字）
         J0112.Text = StrConv(J0112.Text, vbNarrow, 0)
-        If IsNumeric(J0112.Text) = False Then
+        If Decimal.TryParse(J0112.Text, Nothing) = False Then
             J0112.Text = 0
             If Err_flg = False Then
                 Err_flg = True
@@ -237,7 +237,7 @@ Partial Public Class J05H画
         End If
         '数値チェック（文字）
         J0113.Text = StrConv(J0113.Text, vbNarrow, 0)
-        If IsNumeric(J0113.Text) = False Then
+        If Decimal.TryParse(J0113.Text, Nothing) = False Then
             J0113.Text = 0
             If Err_flg = False Then
                 Err_flg = True
@@ -248,7 +248,7 @@ Partial Public Class J05H画
         End If
         '数値チェック（文字）
         J0114.Text = StrConv(J0114.Text, vbNarrow, 0)
-        If IsNumeric(J0114.Text) = False Then
+        If Decimal.TryParse(J0114.Text, Nothing) = False Then
             J0114.Text = 0
             If Err_flg = False Then
                 Err_flg = True
@@ -259,7 +259,7 @@ Partial Public Class J05H画
         End If
         '数値チェック（文字）
         J0115.Text = StrConv(J0115.Text, vbNarrow, 0)
-        If IsNumeric(J0115.Text) = False Then
+        If Decimal.TryParse(J0115.Text, Nothing) = False Then
             J0115.Text = 0
             If Err_flg = False Then
                 Err_flg = True
@@ -270,7 +270,7 @@ Partial Public Class J05H画
         End If
         '数値チェック（文字）
         J0121.Text = StrConv(J0121.Text, vbNarrow, 0)
-        If IsNumeric(J0121.Text) = False Then
+        If Decimal.TryParse(J0121.Text, Nothing) = False Then
             J0121.Text = 0
             If Err_flg = False Then
                 Err_flg = True
@@ -281,7 +281,7 @@ Partial Public Class J05H画
         End If
         '数値チェック（文字）
         J0122.Text = StrConv(J0122.Text, vbNarrow, 0)
-        If IsNumeric(J0122.Text) = False Then
+        If Decimal.TryParse(J0122.Text, Nothing) = False Then
             J0122.Text = 0
             If Err_flg = False Then
                 Err_flg = True
@@ -292,7 +292,7 @@ Partial Public Class J05H画
         End If
         '数値チェック（文字）
         J0123.Text = StrConv(J0123.Text, vbNarrow, 0)
-        If IsNumeric(J0123.Text) = False Then
+        If Decimal.TryParse(J0123.Text, Nothing) = False Then
             J0123.Text = 0
             If Err_flg = False Then
                 Err_flg = True
@@ -303,7 +303,7 @@ Partial Public Class J05H画
         End If
         '数値チェック（文字）
         J0124.Text = StrConv(J0124.Text, vbNarrow, 0)
-        If IsNumeric(J0124.Text) = False Then
+        If Decimal.TryParse(J0124.Text, Nothing) = False Then
             J0124.Text = 0
             If Err_flg = False Then
                 Err_flg = True
@@ -314,7 +314,7 @@ Partial Public Class J05H画
         End If
         '数値チェック（文字）
         J0125.Text = StrConv(J0125.Text, vbNarrow, 0)
-        If IsNumeric(J0125.Text) = False Then
+        If Decimal.TryParse(J0125.Text, Nothing) = False Then
             J0125.Text = 0
             If Err_flg = False Then
                 Err_flg = True
@@ -325,7 +325,7 @@ Partial Public Class J05H画
         End If
         '数値チェック（文字）
         J0132.Text = StrConv(J0132.Text, vbNarrow, 0)
-        If IsNumeric(J0132.Text) = False Then
+        If Decimal.TryParse(J0132.Text, Nothing) = False Then
             J0132.Text = 0
             If Err_flg = False Then
                 Err_flg = True
@@ -336,7 +336,7 @@ Partial Public Class J05H画
         End If
         '数値チェック（文字）
         J0142.Text = StrConv(J0142.Text, vbNarrow, 0)
-        If IsNumeric(J0142.Text) = False Then
+        If Decimal.TryParse(J0142.Text, Nothing) = False Then
             J0142.Text = 0
             If Err_flg = False Then
                 Err_flg = True
@@ -347,7 +347,7 @@ Partial Public Class J05H画
         End If
         '数値チェック（文字）
         J0171.Text = StrConv(J0171.Text, vbNarrow, 0)
-        If IsNumeric(J0171.Text) = False Then
+        If Decimal.TryParse(J0171.Text, Nothing) = False Then
             J0171.Text = 0
             If Err_flg = False Then
                 Err_flg = True
@@ -358,7 +358,7 @@ Partial Public Class J05H画
         End If
         '数値チェック（文字）
         J0172.Text = StrConv(J0172.Text, vbNarrow, 0)
-        If IsNumeric(J0172.Text) = False Then
+        If Decimal.TryParse(J0172.Text, Nothing) = False Then
             J0172.Text = 0
             If Err_flg = False Then
                 Err_flg = True
@@ -369,7 +369,7 @@ Partial Public Class J05H画
         End If
         '数値チェック（文字）
         J0174.Text = StrConv(J0174.Text, vbNarrow, 0)
-        If IsNumeric(J0174.Text) = False Then
+        If Decimal.TryParse(J0174.Text, Nothing) = False Then
             J0174.Text = 0
             If Err_flg = False Then
                 Err_flg = True
@@ -380,7 +380,7 @@ Partial Public Class J05H画
         End If
         '数値チェック（文字）
         J0175.Text = StrConv(J0175.Text, vbNarrow, 0)
-        If IsNumeric(J0175.Text) = False Then
+        If Decimal.TryParse(J0175.Text, Nothing) = False Then
             J0175.Text = 0
             If Err_flg = False Then
                 Err_flg = True
@@ -391,7 +391,7 @@ Partial Public Class J05H画
         End If
         '数値チェック（文字）
         J0181.Text = StrConv(J0181.Text, vbNarrow, 0)
-        If IsNumeric(J0181.Text) = False Then
+        If Decimal.TryParse(J0181.Text, Nothing) = False Then
             J0181.Text = 0
             If Err_flg = False Then
                 Err_flg = True
@@ -402,7 +402,7 @@ Partial Public Class J05H画
         End If
         '数値チェック（文字）
         J0182.Text = StrConv(J0182.Text, vbNarrow, 0)
-        If IsNumeric(J0182.Text) = False Then
+        If Decimal.TryParse(J0182.Text, Nothing) = False Then
             J0182.Text = 0
             If Err_flg = False Then
                 Err_flg = True
@@ -413,7 +413,7 @@ Partial Public Class J05H画
         End If
         '数値チェック（文字）
         J0184.Text = StrConv(J0184.Text, vbNarrow, 0)
-        If IsNumeric(J0184.Text) = False Then
+        If Decimal.TryParse(J0184.Text, Nothing) = False Then
             J0184.Text = 0
             If Err_flg = False Then
                 Err_flg = True
@@ -424,7 +424,7 @@ Partial Public Class J05H画
         End If
         '数値チェック（文字）
         J0185.Text = StrConv(J0185.Text, vbNarrow, 0)
-        If IsNumeric(J0185.Text) = False Then
+        If Decimal.TryParse(J0185.Text, Nothing) = False Then
             J0185.Text = 0
             If Err_flg = False Then
                 Err_flg = True
@@ -435,7 +435,7 @@ Partial Public Class J05H画
         End If
         '数値チェック（文字）
         J0191.Text = StrConv(J0191.Text, vbNarrow, 0)
-        If IsNumeric(J0191.Text) = False Then
+        If Decimal.TryParse(J0191.Text, Nothing) = False Then
             J0191.Text = 0
             If Err_flg = False Then
                 Err_flg = True
@@ -446,7 +446,7 @@ Partial Public Class J05H画
         End If
         '数値チェック（文字）
         J0192.Text = StrConv(J0192.Text, vbNarrow, 0)
-        If IsNumeric(J0192.Text) = False Then
+        If Decimal.TryParse(J0192.Text, Nothing) = False Then
             J0192.Text = 0
             If Err_flg = False Then
                 Err_flg = True
@@ -457,7 +457,7 @@ Partial Public Class J05H画
         End If
         '数値チェック（文字）
         J0194.Text = StrConv(J0194.Text, vbNarrow, 0)
-        If IsNumeric(J0194.Text) = False Then
+        If Decimal.TryParse(J0194.Text, Nothing) = False Then
             J0194.Text = 0
             If Err_flg = False Then
                 Err_flg = True
@@ -468,7 +468,7 @@ Partial Public Class J05H画
         End If
         '数値チェック（文字）
         J0195.Text = StrConv(J0195.Text, vbNarrow, 0)
-        If IsNumeric(J0195.Text) = False Then
+        If Decimal.TryParse(J0195.Text, Nothing) = False Then
             J0195.Text = 0
             If Err_flg = False Then
                 Err_flg = True
@@ -479,7 +479,7 @@ Partial Public Class J05H画
         End If
         '数値チェック（文字）
         J0201.Text = StrConv(J0201.Text, vbNarrow, 0)
-        If IsNumeric(J0201.Text) = False Then
+        If Decimal.TryParse(J0201.Text, Nothing) = False Then
             J0201.Text = 0
             If Err_flg = False Then
                 Err_flg = True
@@ -490,7 +490,7 @@ Partial Public Class J05H画
         End If
         '数値チェック（文字）
         J0202.Text = StrConv(J0202.Text, vbNarrow, 0)
-        If IsNumeric(J0202.Text) = False Then
+        If Decimal.TryParse(J0202.Text, Nothing) = False Then
             J0202.Text = 0
             If Err_flg = False Then
                 Err_flg = True
@@ -501,7 +501,7 @@ Partial Public Class J05H画
         End If
         '数値チェック（文字）
         J0204.Text = StrConv(J0204.Text, vbNarrow, 0)
-        If IsNumeric(J0204.Text) = False Then
+        If Decimal.TryParse(J0204.Text, Nothing) = False Then
             J0204.Text = 0
             If Err_flg = False Then
                 Err_flg = True
@@ -512,7 +512,7 @@ Partial Public Class J05H画
         End If
         '数値チェック（文字）
         J0205.Text = StrConv(J0205.Text, vbNarrow, 0)
-        If IsNumeric(J0205.Text) = False Then
+        If Decimal.TryParse(J0205.Text, Nothing) = False Then
             J0205.Text = 0
             If Err_flg = False Then
                 Err_flg = True

@@ -22,7 +22,7 @@ Partial Public Class J05画
 
         '項番０７１
         J0071.Text = StrConv(J0071.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0071.Text) Then
+        If Not Decimal.TryParse(J0071.Text, Nothing) Then
             ' A non-numeric or empty box is reset to 0. The box is still reported as an error, and
             ' the update can parse it later.
             J0071.Text = 0
@@ -38,7 +38,7 @@ Partial Public Class J05画
         End If
         '項番０７６
         J0076.Text = StrConv(J0076.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0076.Text) Then
+        If Not Decimal.TryParse(J0076.Text, Nothing) Then
             J0076.Text = 0
             If bRet = False Then
                 bRet = True
@@ -49,7 +49,7 @@ Partial Public Class J05画
         End If
         '項番０８１
         J0081.Text = StrConv(J0081.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0081.Text) Then
+        If Not Decimal.TryParse(J0081.Text, Nothing) Then
             J0081.Text = 0
             If bRet = False Then
                 bRet = True
@@ -60,7 +60,7 @@ Partial Public Class J05画
         End If
         '項番０８６
         J0086.Text = StrConv(J0086.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0086.Text) Then
+        If Not Decimal.TryParse(J0086.Text, Nothing) Then
             J0086.Text = 0
             If bRet = False Then
                 bRet = True
@@ -71,7 +71,7 @@ Partial Public Class J05画
         End If
         '項番０９１
         J0091.Text = StrConv(J0091.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0091.Text) Then
+        If Not Decimal.TryParse(J0091.Text, Nothing) Then
             J0091.Text = 0
             If bRet = False Then
                 bRet = True
@@ -82,7 +82,7 @@ Partial Public Class J05画
         End If
         '項番０９６
         J0096.Text = StrConv(J0096.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0096.Text) Then
+        If Not Decimal.TryParse(J0096.Text, Nothing) Then
             J0096.Text = 0
             If bRet = False Then
                 bRet = True
@@ -93,7 +93,7 @@ Partial Public Class J05画
         End If
         '項番１０１
         J0101.Text = StrConv(J0101.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0101.Text) Then
+        If Not Decimal.TryParse(J0101.Text, Nothing) Then
             J0101.Text = 0
             If bRet = False Then
                 bRet = True
@@ -104,7 +104,7 @@ Partial Public Class J05画
         End If
         '項番１０６
         J0106.Text = StrConv(J0106.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0106.Text) Then
+        If Not Decimal.TryParse(J0106.Text, Nothing) Then
             J0106.Text = 0
             If bRet = False Then
                 bRet = True
@@ -115,7 +115,7 @@ Partial Public Class J05画
         End If
         '項番１７１
         J0171.Text = StrConv(J0171.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0171.Text) Then
+        If Not Decimal.TryParse(J0171.Text, Nothing) Then
             J0171.Text = 0
             If bRet = False Then
                 bRet = True
@@ -126,7 +126,7 @@ Partial Public Class J05画
         End If
         '項番１７４
         J0174.Text = StrConv(J0174.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0174.Text) Then
+        If Not Decimal.TryParse(J0174.Text, Nothing) Then
             J0174.Text = 0
             If bRet = False Then
                 bRet = True
@@ -137,7 +137,7 @@ Partial Public Class J05画
         End If
         '項番１７５
         J0175.Text = StrConv(J0175.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0175.Text) Then
+        If Not Decimal.TryParse(J0175.Text, Nothing) Then
             J0175.Text = 0
             If bRet = False Then
                 bRet = True
@@ -148,7 +148,7 @@ Partial Public Class J05画
         End If
         '項番１８１
         J0181.Text = StrConv(J0181.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0181.Text) Then
+        If Not Decimal.TryParse(J0181.Text, Nothing) Then
             J0181.Text = 0
             If bRet = False Then
                 bRet = True
@@ -159,7 +159,7 @@ Partial Public Class J05画
         End If
         '項番１８４
         J0184.Text = StrConv(J0184.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0184.Text) Then
+        If Not Decimal.TryParse(J0184.Text, Nothing) Then
             J0184.Text = 0
             If bRet = False Then
                 bRet = True
@@ -170,7 +170,7 @@ Partial Public Class J05画
         End If
         '項番１８５
         J0185.Text = StrConv(J0185.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0185.Text) Then
+        If Not Decimal.TryParse(J0185.Text, Nothing) Then
             J0185.Text = 0
             If bRet = False Then
                 bRet = True
@@ -181,7 +181,7 @@ Partial Public Class J05画
         End If
         '項番１９１
         J0191.Text = StrConv(J0191.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0191.Text) Then
+        If Not Decimal.TryParse(J0191.Text, Nothing) Then
             J0191.Text = 0
             If bRet = False Then
                 bRet = True
@@ -192,7 +192,7 @@ Partial Public Class J05画
         End If
         '項番１９４
         J0194.Text = StrConv(J0194.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0194.Text) Then
+        If Not Decimal.TryParse(J0194.Text, Nothing) Then
             J0194.Text = 0
             If bRet = False Then
                 bRet = True
@@ -203,7 +203,7 @@ Partial Public Class J05画
         End If
         '項番１９５
         J0195.Text = StrConv(J0195.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0195.Text) Then
+        If Not Decimal.TryParse(J0195.Text, Nothing) Then
             J0195.Text = 0
             If bRet = False Then
                 bRet = True
@@ -214,7 +214,7 @@ Partial Public Class J05画
         End If
         '項番２０１
         J0201.Text = StrConv(J0201.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0201.Text) Then
+        If Not Decimal.TryParse(J0201.Text, Nothing) Then
             J0201.Text = 0
             If bRet = False Then
                 bRet = True
@@ -225,7 +225,7 @@ Partial Public Class J05画
         End If
         '項番２０４
         J0204.Text = StrConv(J0204.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0204.Text) Then
+        If Not Decimal.TryParse(J0204.Text, Nothing) Then
             J0204.Text = 0
             If bRet = False Then
                 bRet = True
@@ -236,7 +236,7 @@ Partial Public Class J05画
         End If
         '項番２０５
         J0205.Text = StrConv(J0205.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0205.Text) Then
+        If Not Decimal.TryParse(J0205.Text, Nothing) Then
             J0205.Text = 0
             If bRet = False Then
                 bRet = True

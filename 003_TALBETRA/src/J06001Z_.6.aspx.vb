@@ -27,13 +27,13 @@ Partial Public Class J06001Z画
         ' call at the end always has a target.
         Dim objFocusMsg As TextBox = Nothing
 
-        ' Narrowing runs before IsNumeric so that digits typed in full-width form count as
+        ' Narrowing runs before Decimal.TryParse so that digits typed in full-width form count as
         ' numbers; for example "１２３４" becomes "1234" and passes. The narrowed text is written back
         ' to the box even when the value then fails the check.
         J104201.Text = StrConv(J104201.Text, VbStrConv.Narrow)
         ' An empty box fails here too, so a blank field is reset to 0 and makes the whole check
         ' fail. A blank is not quietly accepted as zero.
-        If Not IsNumeric(J104201.Text) Then
+        If Not Decimal.TryParse(J104201.Text, Nothing) Then
             ' The integer 0 is converted implicitly to the text "0". The user's entry is
             ' overwritten before the warning appears, so the flagged field shows 0 rather than the
             ' value that was rejected.
@@ -59,7 +59,7 @@ Partial Public Class J06001Z画
         ' on up to 15. Keep this order when adding or moving fields, because it decides which box
         ' gets focus.
         J104701.Text = StrConv(J104701.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J104701.Text) Then
+        If Not Decimal.TryParse(J104701.Text, Nothing) Then
             J104701.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -69,7 +69,7 @@ Partial Public Class J06001Z画
             J104701.Text = String.Format("{0:###,###,###,##0}", CDec(J104701.Text))
         End If
         J104801.Text = StrConv(J104801.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J104801.Text) Then
+        If Not Decimal.TryParse(J104801.Text, Nothing) Then
             J104801.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -79,7 +79,7 @@ Partial Public Class J06001Z画
             J104801.Text = String.Format("{0:###,###,###,##0}", CDec(J104801.Text))
         End If
         J104202.Text = StrConv(J104202.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J104202.Text) Then
+        If Not Decimal.TryParse(J104202.Text, Nothing) Then
             J104202.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -89,7 +89,7 @@ Partial Public Class J06001Z画
             J104202.Text = String.Format("{0:###,###,###,##0}", CDec(J104202.Text))
         End If
         J104702.Text = StrConv(J104702.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J104702.Text) Then
+        If Not Decimal.TryParse(J104702.Text, Nothing) Then
             J104702.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -99,7 +99,7 @@ Partial Public Class J06001Z画
             J104702.Text = String.Format("{0:###,###,###,##0}", CDec(J104702.Text))
         End If
         J104802.Text = StrConv(J104802.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J104802.Text) Then
+        If Not Decimal.TryParse(J104802.Text, Nothing) Then
             J104802.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -109,7 +109,7 @@ Partial Public Class J06001Z画
             J104802.Text = String.Format("{0:###,###,###,##0}", CDec(J104802.Text))
         End If
         J104203.Text = StrConv(J104203.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J104203.Text) Then
+        If Not Decimal.TryParse(J104203.Text, Nothing) Then
             J104203.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -119,7 +119,7 @@ Partial Public Class J06001Z画
             J104203.Text = String.Format("{0:###,###,###,##0}", CDec(J104203.Text))
         End If
         J104703.Text = StrConv(J104703.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J104703.Text) Then
+        If Not Decimal.TryParse(J104703.Text, Nothing) Then
             J104703.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -129,7 +129,7 @@ Partial Public Class J06001Z画
             J104703.Text = String.Format("{0:###,###,###,##0}", CDec(J104703.Text))
         End If
         J104803.Text = StrConv(J104803.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J104803.Text) Then
+        If Not Decimal.TryParse(J104803.Text, Nothing) Then
             J104803.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -139,7 +139,7 @@ Partial Public Class J06001Z画
             J104803.Text = String.Format("{0:###,###,###,##0}", CDec(J104803.Text))
         End If
         J104204.Text = StrConv(J104204.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J104204.Text) Then
+        If Not Decimal.TryParse(J104204.Text, Nothing) Then
             J104204.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -149,7 +149,7 @@ Partial Public Class J06001Z画
             J104204.Text = String.Format("{0:###,###,###,##0}", CDec(J104204.Text))
         End If
         J104704.Text = StrConv(J104704.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J104704.Text) Then
+        If Not Decimal.TryParse(J104704.Text, Nothing) Then
             J104704.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -159,7 +159,7 @@ Partial Public Class J06001Z画
             J104704.Text = String.Format("{0:###,###,###,##0}", CDec(J104704.Text))
         End If
         J104804.Text = StrConv(J104804.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J104804.Text) Then
+        If Not Decimal.TryParse(J104804.Text, Nothing) Then
             J104804.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -169,7 +169,7 @@ Partial Public Class J06001Z画
             J104804.Text = String.Format("{0:###,###,###,##0}", CDec(J104804.Text))
         End If
         J104205.Text = StrConv(J104205.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J104205.Text) Then
+        If Not Decimal.TryParse(J104205.Text, Nothing) Then
             J104205.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -179,7 +179,7 @@ Partial Public Class J06001Z画
             J104205.Text = String.Format("{0:###,###,###,##0}", CDec(J104205.Text))
         End If
         J104705.Text = StrConv(J104705.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J104705.Text) Then
+        If Not Decimal.TryParse(J104705.Text, Nothing) Then
             J104705.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -189,7 +189,7 @@ Partial Public Class J06001Z画
             J104705.Text = String.Format("{0:###,###,###,##0}", CDec(J104705.Text))
         End If
         J104805.Text = StrConv(J104805.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J104805.Text) Then
+        If Not Decimal.TryParse(J104805.Text, Nothing) Then
             J104805.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -199,7 +199,7 @@ Partial Public Class J06001Z画
             J104805.Text = String.Format("{0:###,###,###,##0}", CDec(J104805.Text))
         End If
         J104206.Text = StrConv(J104206.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J104206.Text) Then
+        If Not Decimal.TryParse(J104206.Text, Nothing) Then
             J104206.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -209,7 +209,7 @@ Partial Public Class J06001Z画
             J104206.Text = String.Format("{0:###,###,###,##0}", CDec(J104206.Text))
         End If
         J104706.Text = StrConv(J104706.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J104706.Text) Then
+        If Not Decimal.TryParse(J104706.Text, Nothing) Then
             J104706.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -219,7 +219,7 @@ Partial Public Class J06001Z画
             J104706.Text = String.Format("{0:###,###,###,##0}", CDec(J104706.Text))
         End If
         J104806.Text = StrConv(J104806.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J104806.Text) Then
+        If Not Decimal.TryParse(J104806.Text, Nothing) Then
             J104806.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -229,7 +229,7 @@ Partial Public Class J06001Z画
             J104806.Text = String.Format("{0:###,###,###,##0}", CDec(J104806.Text))
         End If
         J104207.Text = StrConv(J104207.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J104207.Text) Then
+        If Not Decimal.TryParse(J104207.Text, Nothing) Then
             J104207.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -239,7 +239,7 @@ Partial Public Class J06001Z画
             J104207.Text = String.Format("{0:###,###,###,##0}", CDec(J104207.Text))
         End If
         J104707.Text = StrConv(J104707.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J104707.Text) Then
+        If Not Decimal.TryParse(J104707.Text, Nothing) Then
             J104707.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -249,7 +249,7 @@ Partial Public Class J06001Z画
             J104707.Text = String.Format("{0:###,###,###,##0}", CDec(J104707.Text))
         End If
         J104807.Text = StrConv(J104807.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J104807.Text) Then
+        If Not Decimal.TryParse(J104807.Text, Nothing) Then
             J104807.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -259,7 +259,7 @@ Partial Public Class J06001Z画
             J104807.Text = String.Format("{0:###,###,###,##0}", CDec(J104807.Text))
         End If
         J104208.Text = StrConv(J104208.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J104208.Text) Then
+        If Not Decimal.TryParse(J104208.Text, Nothing) Then
             J104208.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -269,7 +269,7 @@ Partial Public Class J06001Z画
             J104208.Text = String.Format("{0:###,###,###,##0}", CDec(J104208.Text))
         End If
         J104708.Text = StrConv(J104708.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J104708.Text) Then
+        If Not Decimal.TryParse(J104708.Text, Nothing) Then
             J104708.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -279,7 +279,7 @@ Partial Public Class J06001Z画
             J104708.Text = String.Format("{0:###,###,###,##0}", CDec(J104708.Text))
         End If
         J104808.Text = StrConv(J104808.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J104808.Text) Then
+        If Not Decimal.TryParse(J104808.Text, Nothing) Then
             J104808.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -289,7 +289,7 @@ Partial Public Class J06001Z画
             J104808.Text = String.Format("{0:###,###,###,##0}", CDec(J104808.Text))
         End If
         J104209.Text = StrConv(J104209.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J104209.Text) Then
+        If Not Decimal.TryParse(J104209.Text, Nothing) Then
             J104209.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -299,7 +299,7 @@ Partial Public Class J06001Z画
             J104209.Text = String.Format("{0:###,###,###,##0}", CDec(J104209.Text))
         End If
         J104709.Text = StrConv(J104709.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J104709.Text) Then
+        If Not Decimal.TryParse(J104709.Text, Nothing) Then
             J104709.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -309,7 +309,7 @@ Partial Public Class J06001Z画
             J104709.Text = String.Format("{0:###,###,###,##0}", CDec(J104709.Text))
         End If
         J104809.Text = StrConv(J104809.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J104809.Text) Then
+        If Not Decimal.TryParse(J104809.Text, Nothing) Then
             J104809.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -319,7 +319,7 @@ Partial Public Class J06001Z画
             J104809.Text = String.Format("{0:###,###,###,##0}", CDec(J104809.Text))
         End If
         J104210.Text = StrConv(J104210.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J104210.Text) Then
+        If Not Decimal.TryParse(J104210.Text, Nothing) Then
             J104210.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -329,7 +329,7 @@ Partial Public Class J06001Z画
             J104210.Text = String.Format("{0:###,###,###,##0}", CDec(J104210.Text))
         End If
         J104710.Text = StrConv(J104710.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J104710.Text) Then
+        If Not Decimal.TryParse(J104710.Text, Nothing) Then
             J104710.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -339,7 +339,7 @@ Partial Public Class J06001Z画
             J104710.Text = String.Format("{0:###,###,###,##0}", CDec(J104710.Text))
         End If
         J104810.Text = StrConv(J104810.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J104810.Text) Then
+        If Not Decimal.TryParse(J104810.Text, Nothing) Then
             J104810.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -349,7 +349,7 @@ Partial Public Class J06001Z画
             J104810.Text = String.Format("{0:###,###,###,##0}", CDec(J104810.Text))
         End If
         J104211.Text = StrConv(J104211.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J104211.Text) Then
+        If Not Decimal.TryParse(J104211.Text, Nothing) Then
             J104211.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -359,7 +359,7 @@ Partial Public Class J06001Z画
             J104211.Text = String.Format("{0:###,###,###,##0}", CDec(J104211.Text))
         End If
         J104711.Text = StrConv(J104711.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J104711.Text) Then
+        If Not Decimal.TryParse(J104711.Text, Nothing) Then
             J104711.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -369,7 +369,7 @@ Partial Public Class J06001Z画
             J104711.Text = String.Format("{0:###,###,###,##0}", CDec(J104711.Text))
         End If
         J104811.Text = StrConv(J104811.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J104811.Text) Then
+        If Not Decimal.TryParse(J104811.Text, Nothing) Then
             J104811.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -379,7 +379,7 @@ Partial Public Class J06001Z画
             J104811.Text = String.Format("{0:###,###,###,##0}", CDec(J104811.Text))
         End If
         J104212.Text = StrConv(J104212.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J104212.Text) Then
+        If Not Decimal.TryParse(J104212.Text, Nothing) Then
             J104212.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -389,7 +389,7 @@ Partial Public Class J06001Z画
             J104212.Text = String.Format("{0:###,###,###,##0}", CDec(J104212.Text))
         End If
         J104712.Text = StrConv(J104712.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J104712.Text) Then
+        If Not Decimal.TryParse(J104712.Text, Nothing) Then
             J104712.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -399,7 +399,7 @@ Partial Public Class J06001Z画
             J104712.Text = String.Format("{0:###,###,###,##0}", CDec(J104712.Text))
         End If
         J104812.Text = StrConv(J104812.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J104812.Text) Then
+        If Not Decimal.TryParse(J104812.Text, Nothing) Then
             J104812.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -409,7 +409,7 @@ Partial Public Class J06001Z画
             J104812.Text = String.Format("{0:###,###,###,##0}", CDec(J104812.Text))
         End If
         J104213.Text = StrConv(J104213.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J104213.Text) Then
+        If Not Decimal.TryParse(J104213.Text, Nothing) Then
             J104213.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -419,7 +419,7 @@ Partial Public Class J06001Z画
             J104213.Text = String.Format("{0:###,###,###,##0}", CDec(J104213.Text))
         End If
         J104713.Text = StrConv(J104713.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J104713.Text) Then
+        If Not Decimal.TryParse(J104713.Text, Nothing) Then
             J104713.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -429,7 +429,7 @@ Partial Public Class J06001Z画
             J104713.Text = String.Format("{0:###,###,###,##0}", CDec(J104713.Text))
         End If
         J104813.Text = StrConv(J104813.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J104813.Text) Then
+        If Not Decimal.TryParse(J104813.Text, Nothing) Then
             J104813.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -439,7 +439,7 @@ Partial Public Class J06001Z画
             J104813.Text = String.Format("{0:###,###,###,##0}", CDec(J104813.Text))
         End If
         J104214.Text = StrConv(J104214.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J104214.Text) Then
+        If Not Decimal.TryParse(J104214.Text, Nothing) Then
             J104214.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -449,7 +449,7 @@ Partial Public Class J06001Z画
             J104214.Text = String.Format("{0:###,###,###,##0}", CDec(J104214.Text))
         End If
         J104714.Text = StrConv(J104714.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J104714.Text) Then
+        If Not Decimal.TryParse(J104714.Text, Nothing) Then
             J104714.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -459,7 +459,7 @@ Partial Public Class J06001Z画
             J104714.Text = String.Format("{0:###,###,###,##0}", CDec(J104714.Text))
         End If
         J104814.Text = StrConv(J104814.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J104814.Text) Then
+        If Not Decimal.TryParse(J104814.Text, Nothing) Then
             J104814.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -469,7 +469,7 @@ Partial Public Class J06001Z画
             J104814.Text = String.Format("{0:###,###,###,##0}", CDec(J104814.Text))
         End If
         J104215.Text = StrConv(J104215.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J104215.Text) Then
+        If Not Decimal.TryParse(J104215.Text, Nothing) Then
             J104215.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -479,7 +479,7 @@ Partial Public Class J06001Z画
             J104215.Text = String.Format("{0:###,###,###,##0}", CDec(J104215.Text))
         End If
         J104715.Text = StrConv(J104715.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J104715.Text) Then
+        If Not Decimal.TryParse(J104715.Text, Nothing) Then
             J104715.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -489,7 +489,7 @@ Partial Public Class J06001Z画
             J104715.Text = String.Format("{0:###,###,###,##0}", CDec(J104715.Text))
         End If
         J104815.Text = StrConv(J104815.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J104815.Text) Then
+        If Not Decimal.TryParse(J104815.Text, Nothing) Then
             J104815.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -501,7 +501,7 @@ Partial Public Class J06001Z画
         ' The 45 J2 fields follow all 45 J1 fields in the same suffix order, so any failing J1
         ' field takes focus ahead of any failing J2 field.
         J204201.Text = StrConv(J204201.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204201.Text) Then
+        If Not Decimal.TryParse(J204201.Text, Nothing) Then
             J204201.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -511,7 +511,7 @@ Partial Public Class J06001Z画
             J204201.Text = String.Format("{0:###,###,###,##0}", CDec(J204201.Text))
         End If
         J204701.Text = StrConv(J204701.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204701.Text) Then
+        If Not Decimal.TryParse(J204701.Text, Nothing) Then
             J204701.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -521,7 +521,7 @@ Partial Public Class J06001Z画
             J204701.Text = String.Format("{0:###,###,###,##0}", CDec(J204701.Text))
         End If
         J204801.Text = StrConv(J204801.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204801.Text) Then
+        If Not Decimal.TryParse(J204801.Text, Nothing) Then
             J204801.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -531,7 +531,7 @@ Partial Public Class J06001Z画
             J204801.Text = String.Format("{0:###,###,###,##0}", CDec(J204801.Text))
         End If
         J204202.Text = StrConv(J204202.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204202.Text) Then
+        If Not Decimal.TryParse(J204202.Text, Nothing) Then
             J204202.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -541,7 +541,7 @@ Partial Public Class J06001Z画
             J204202.Text = String.Format("{0:###,###,###,##0}", CDec(J204202.Text))
         End If
         J204702.Text = StrConv(J204702.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204702.Text) Then
+        If Not Decimal.TryParse(J204702.Text, Nothing) Then
             J204702.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -551,7 +551,7 @@ Partial Public Class J06001Z画
             J204702.Text = String.Format("{0:###,###,###,##0}", CDec(J204702.Text))
         End If
         J204802.Text = StrConv(J204802.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204802.Text) Then
+        If Not Decimal.TryParse(J204802.Text, Nothing) Then
             J204802.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -561,7 +561,7 @@ Partial Public Class J06001Z画
             J204802.Text = String.Format("{0:###,###,###,##0}", CDec(J204802.Text))
         End If
         J204203.Text = StrConv(J204203.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204203.Text) Then
+        If Not Decimal.TryParse(J204203.Text, Nothing) Then
             J204203.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -571,7 +571,7 @@ Partial Public Class J06001Z画
             J204203.Text = String.Format("{0:###,###,###,##0}", CDec(J204203.Text))
         End If
         J204703.Text = StrConv(J204703.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204703.Text) Then
+        If Not Decimal.TryParse(J204703.Text, Nothing) Then
             J204703.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -581,7 +581,7 @@ Partial Public Class J06001Z画
             J204703.Text = String.Format("{0:###,###,###,##0}", CDec(J204703.Text))
         End If
         J204803.Text = StrConv(J204803.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204803.Text) Then
+        If Not Decimal.TryParse(J204803.Text, Nothing) Then
             J204803.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -591,7 +591,7 @@ Partial Public Class J06001Z画
             J204803.Text = String.Format("{0:###,###,###,##0}", CDec(J204803.Text))
         End If
         J204204.Text = StrConv(J204204.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204204.Text) Then
+        If Not Decimal.TryParse(J204204.Text, Nothing) Then
             J204204.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -601,7 +601,7 @@ Partial Public Class J06001Z画
             J204204.Text = String.Format("{0:###,###,###,##0}", CDec(J204204.Text))
         End If
         J204704.Text = StrConv(J204704.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204704.Text) Then
+        If Not Decimal.TryParse(J204704.Text, Nothing) Then
             J204704.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -611,7 +611,7 @@ Partial Public Class J06001Z画
             J204704.Text = String.Format("{0:###,###,###,##0}", CDec(J204704.Text))
         End If
         J204804.Text = StrConv(J204804.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204804.Text) Then
+        If Not Decimal.TryParse(J204804.Text, Nothing) Then
             J204804.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -621,7 +621,7 @@ Partial Public Class J06001Z画
             J204804.Text = String.Format("{0:###,###,###,##0}", CDec(J204804.Text))
         End If
         J204205.Text = StrConv(J204205.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204205.Text) Then
+        If Not Decimal.TryParse(J204205.Text, Nothing) Then
             J204205.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -631,7 +631,7 @@ Partial Public Class J06001Z画
             J204205.Text = String.Format("{0:###,###,###,##0}", CDec(J204205.Text))
         End If
         J204705.Text = StrConv(J204705.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204705.Text) Then
+        If Not Decimal.TryParse(J204705.Text, Nothing) Then
             J204705.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -641,7 +641,7 @@ Partial Public Class J06001Z画
             J204705.Text = String.Format("{0:###,###,###,##0}", CDec(J204705.Text))
         End If
         J204805.Text = StrConv(J204805.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204805.Text) Then
+        If Not Decimal.TryParse(J204805.Text, Nothing) Then
             J204805.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -651,7 +651,7 @@ Partial Public Class J06001Z画
             J204805.Text = String.Format("{0:###,###,###,##0}", CDec(J204805.Text))
         End If
         J204206.Text = StrConv(J204206.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204206.Text) Then
+        If Not Decimal.TryParse(J204206.Text, Nothing) Then
             J204206.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -661,7 +661,7 @@ Partial Public Class J06001Z画
             J204206.Text = String.Format("{0:###,###,###,##0}", CDec(J204206.Text))
         End If
         J204706.Text = StrConv(J204706.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204706.Text) Then
+        If Not Decimal.TryParse(J204706.Text, Nothing) Then
             J204706.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -671,7 +671,7 @@ Partial Public Class J06001Z画
             J204706.Text = String.Format("{0:###,###,###,##0}", CDec(J204706.Text))
         End If
         J204806.Text = StrConv(J204806.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204806.Text) Then
+        If Not Decimal.TryParse(J204806.Text, Nothing) Then
             J204806.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -681,7 +681,7 @@ Partial Public Class J06001Z画
             J204806.Text = String.Format("{0:###,###,###,##0}", CDec(J204806.Text))
         End If
         J204207.Text = StrConv(J204207.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204207.Text) Then
+        If Not Decimal.TryParse(J204207.Text, Nothing) Then
             J204207.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -691,7 +691,7 @@ Partial Public Class J06001Z画
             J204207.Text = String.Format("{0:###,###,###,##0}", CDec(J204207.Text))
         End If
         J204707.Text = StrConv(J204707.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204707.Text) Then
+        If Not Decimal.TryParse(J204707.Text, Nothing) Then
             J204707.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -701,7 +701,7 @@ Partial Public Class J06001Z画
             J204707.Text = String.Format("{0:###,###,###,##0}", CDec(J204707.Text))
         End If
         J204807.Text = StrConv(J204807.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204807.Text) Then
+        If Not Decimal.TryParse(J204807.Text, Nothing) Then
             J204807.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -711,7 +711,7 @@ Partial Public Class J06001Z画
             J204807.Text = String.Format("{0:###,###,###,##0}", CDec(J204807.Text))
         End If
         J204208.Text = StrConv(J204208.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204208.Text) Then
+        If Not Decimal.TryParse(J204208.Text, Nothing) Then
             J204208.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -721,7 +721,7 @@ Partial Public Class J06001Z画
             J204208.Text = String.Format("{0:###,###,###,##0}", CDec(J204208.Text))
         End If
         J204708.Text = StrConv(J204708.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204708.Text) Then
+        If Not Decimal.TryParse(J204708.Text, Nothing) Then
             J204708.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -731,7 +731,7 @@ Partial Public Class J06001Z画
             J204708.Text = String.Format("{0:###,###,###,##0}", CDec(J204708.Text))
         End If
         J204808.Text = StrConv(J204808.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204808.Text) Then
+        If Not Decimal.TryParse(J204808.Text, Nothing) Then
             J204808.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -741,7 +741,7 @@ Partial Public Class J06001Z画
             J204808.Text = String.Format("{0:###,###,###,##0}", CDec(J204808.Text))
         End If
         J204209.Text = StrConv(J204209.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204209.Text) Then
+        If Not Decimal.TryParse(J204209.Text, Nothing) Then
             J204209.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -751,7 +751,7 @@ Partial Public Class J06001Z画
             J204209.Text = String.Format("{0:###,###,###,##0}", CDec(J204209.Text))
         End If
         J204709.Text = StrConv(J204709.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204709.Text) Then
+        If Not Decimal.TryParse(J204709.Text, Nothing) Then
             J204709.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -761,7 +761,7 @@ Partial Public Class J06001Z画
             J204709.Text = String.Format("{0:###,###,###,##0}", CDec(J204709.Text))
         End If
         J204809.Text = StrConv(J204809.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204809.Text) Then
+        If Not Decimal.TryParse(J204809.Text, Nothing) Then
             J204809.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -771,7 +771,7 @@ Partial Public Class J06001Z画
             J204809.Text = String.Format("{0:###,###,###,##0}", CDec(J204809.Text))
         End If
         J204210.Text = StrConv(J204210.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204210.Text) Then
+        If Not Decimal.TryParse(J204210.Text, Nothing) Then
             J204210.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -781,7 +781,7 @@ Partial Public Class J06001Z画
             J204210.Text = String.Format("{0:###,###,###,##0}", CDec(J204210.Text))
         End If
         J204710.Text = StrConv(J204710.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204710.Text) Then
+        If Not Decimal.TryParse(J204710.Text, Nothing) Then
             J204710.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -791,7 +791,7 @@ Partial Public Class J06001Z画
             J204710.Text = String.Format("{0:###,###,###,##0}", CDec(J204710.Text))
         End If
         J204810.Text = StrConv(J204810.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204810.Text) Then
+        If Not Decimal.TryParse(J204810.Text, Nothing) Then
             J204810.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -801,7 +801,7 @@ Partial Public Class J06001Z画
             J204810.Text = String.Format("{0:###,###,###,##0}", CDec(J204810.Text))
         End If
         J204211.Text = StrConv(J204211.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204211.Text) Then
+        If Not Decimal.TryParse(J204211.Text, Nothing) Then
             J204211.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -811,7 +811,7 @@ Partial Public Class J06001Z画
             J204211.Text = String.Format("{0:###,###,###,##0}", CDec(J204211.Text))
         End If
         J204711.Text = StrConv(J204711.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204711.Text) Then
+        If Not Decimal.TryParse(J204711.Text, Nothing) Then
             J204711.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -821,7 +821,7 @@ Partial Public Class J06001Z画
             J204711.Text = String.Format("{0:###,###,###,##0}", CDec(J204711.Text))
         End If
         J204811.Text = StrConv(J204811.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204811.Text) Then
+        If Not Decimal.TryParse(J204811.Text, Nothing) Then
             J204811.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -831,7 +831,7 @@ Partial Public Class J06001Z画
             J204811.Text = String.Format("{0:###,###,###,##0}", CDec(J204811.Text))
         End If
         J204212.Text = StrConv(J204212.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204212.Text) Then
+        If Not Decimal.TryParse(J204212.Text, Nothing) Then
             J204212.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -841,7 +841,7 @@ Partial Public Class J06001Z画
             J204212.Text = String.Format("{0:###,###,###,##0}", CDec(J204212.Text))
         End If
         J204712.Text = StrConv(J204712.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204712.Text) Then
+        If Not Decimal.TryParse(J204712.Text, Nothing) Then
             J204712.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -851,7 +851,7 @@ Partial Public Class J06001Z画
             J204712.Text = String.Format("{0:###,###,###,##0}", CDec(J204712.Text))
         End If
         J204812.Text = StrConv(J204812.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204812.Text) Then
+        If Not Decimal.TryParse(J204812.Text, Nothing) Then
             J204812.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -861,7 +861,7 @@ Partial Public Class J06001Z画
             J204812.Text = String.Format("{0:###,###,###,##0}", CDec(J204812.Text))
         End If
         J204213.Text = StrConv(J204213.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204213.Text) Then
+        If Not Decimal.TryParse(J204213.Text, Nothing) Then
             J204213.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -871,7 +871,7 @@ Partial Public Class J06001Z画
             J204213.Text = String.Format("{0:###,###,###,##0}", CDec(J204213.Text))
         End If
         J204713.Text = StrConv(J204713.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204713.Text) Then
+        If Not Decimal.TryParse(J204713.Text, Nothing) Then
             J204713.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -881,7 +881,7 @@ Partial Public Class J06001Z画
             J204713.Text = String.Format("{0:###,###,###,##0}", CDec(J204713.Text))
         End If
         J204813.Text = StrConv(J204813.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204813.Text) Then
+        If Not Decimal.TryParse(J204813.Text, Nothing) Then
             J204813.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -891,7 +891,7 @@ Partial Public Class J06001Z画
             J204813.Text = String.Format("{0:###,###,###,##0}", CDec(J204813.Text))
         End If
         J204214.Text = StrConv(J204214.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204214.Text) Then
+        If Not Decimal.TryParse(J204214.Text, Nothing) Then
             J204214.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -901,7 +901,7 @@ Partial Public Class J06001Z画
             J204214.Text = String.Format("{0:###,###,###,##0}", CDec(J204214.Text))
         End If
         J204714.Text = StrConv(J204714.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204714.Text) Then
+        If Not Decimal.TryParse(J204714.Text, Nothing) Then
             J204714.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -911,7 +911,7 @@ Partial Public Class J06001Z画
             J204714.Text = String.Format("{0:###,###,###,##0}", CDec(J204714.Text))
         End If
         J204814.Text = StrConv(J204814.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204814.Text) Then
+        If Not Decimal.TryParse(J204814.Text, Nothing) Then
             J204814.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -921,7 +921,7 @@ Partial Public Class J06001Z画
             J204814.Text = String.Format("{0:###,###,###,##0}", CDec(J204814.Text))
         End If
         J204215.Text = StrConv(J204215.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204215.Text) Then
+        If Not Decimal.TryParse(J204215.Text, Nothing) Then
             J204215.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -931,7 +931,7 @@ Partial Public Class J06001Z画
             J204215.Text = String.Format("{0:###,###,###,##0}", CDec(J204215.Text))
         End If
         J204715.Text = StrConv(J204715.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204715.Text) Then
+        If Not Decimal.TryParse(J204715.Text, Nothing) Then
             J204715.Text = 0
             If blnFlg = False Then
                 blnFlg = True
@@ -941,7 +941,7 @@ Partial Public Class J06001Z画
             J204715.Text = String.Format("{0:###,###,###,##0}", CDec(J204715.Text))
         End If
         J204815.Text = StrConv(J204815.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204815.Text) Then
+        If Not Decimal.TryParse(J204815.Text, Nothing) Then
             J204815.Text = 0
             If blnFlg = False Then
                 blnFlg = True

@@ -24,10 +24,10 @@ Partial Public Class J06001画
         J0011.Text = StrConv(J0011.Text, VbStrConv.Narrow) '全角を半角変換
         ' The test runs on the narrowed text, so "１２３" passes as "123" while letters or mixed text
         ' fail. Like Decimal.Parse below, it reads separators from the current culture.
-        If Not IsNumeric(J0011.Text) Then
+        If Not Decimal.TryParse(J0011.Text, Nothing) Then
             ' Assigning the Integer 0 to Text relies on implicit conversion to "0", which compiles
             ' only with Option Strict Off. The entry the user typed is replaced here, so the box
-            ' that gets the focus shows "0", not the bad input. An empty box also fails IsNumeric,
+            ' that gets the focus shows "0", not the bad input. An empty box also fails Decimal.TryParse,
             ' so a blank field counts as invalid and is filled with "0".
             J0011.Text = 0
             ' Only the first invalid field in block order is kept. Later invalid fields are still
@@ -52,7 +52,7 @@ Partial Public Class J06001画
         ' place in the block, including the errc assignment, or a failure would reset one box and
         ' focus another.
         J0015.Text = StrConv(J0015.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J0015.Text) Then
+        If Not Decimal.TryParse(J0015.Text, Nothing) Then
             J0015.Text = 0
             If errf = False Then
                 errf = True
@@ -63,7 +63,7 @@ Partial Public Class J06001画
         End If
 
         J0022.Text = StrConv(J0022.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J0022.Text) Then
+        If Not Decimal.TryParse(J0022.Text, Nothing) Then
             J0022.Text = 0
             If errf = False Then
                 errf = True
@@ -76,7 +76,7 @@ Partial Public Class J06001画
         ' Blocks run top to bottom. Moving a block changes which invalid box gets the focus when
         ' several fail.
         J104201.Text = StrConv(J104201.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J104201.Text) Then
+        If Not Decimal.TryParse(J104201.Text, Nothing) Then
             J104201.Text = 0
             If errf = False Then
                 errf = True
@@ -87,7 +87,7 @@ Partial Public Class J06001画
         End If
 
         J104701.Text = StrConv(J104701.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J104701.Text) Then
+        If Not Decimal.TryParse(J104701.Text, Nothing) Then
             J104701.Text = 0
             If errf = False Then
                 errf = True
@@ -98,7 +98,7 @@ Partial Public Class J06001画
         End If
 
         J104801.Text = StrConv(J104801.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J104801.Text) Then
+        If Not Decimal.TryParse(J104801.Text, Nothing) Then
             J104801.Text = 0
             If errf = False Then
                 errf = True
@@ -109,7 +109,7 @@ Partial Public Class J06001画
         End If
 
         J104202.Text = StrConv(J104202.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J104202.Text) Then
+        If Not Decimal.TryParse(J104202.Text, Nothing) Then
             J104202.Text = 0
             If errf = False Then
                 errf = True
@@ -120,7 +120,7 @@ Partial Public Class J06001画
         End If
 
         J104702.Text = StrConv(J104702.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J104702.Text) Then
+        If Not Decimal.TryParse(J104702.Text, Nothing) Then
             J104702.Text = 0
             If errf = False Then
                 errf = True
@@ -131,7 +131,7 @@ Partial Public Class J06001画
         End If
 
         J104802.Text = StrConv(J104802.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J104802.Text) Then
+        If Not Decimal.TryParse(J104802.Text, Nothing) Then
             J104802.Text = 0
             If errf = False Then
                 errf = True
@@ -142,7 +142,7 @@ Partial Public Class J06001画
         End If
 
         J104203.Text = StrConv(J104203.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J104203.Text) Then
+        If Not Decimal.TryParse(J104203.Text, Nothing) Then
             J104203.Text = 0
             If errf = False Then
                 errf = True
@@ -153,7 +153,7 @@ Partial Public Class J06001画
         End If
 
         J104703.Text = StrConv(J104703.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J104703.Text) Then
+        If Not Decimal.TryParse(J104703.Text, Nothing) Then
             J104703.Text = 0
             If errf = False Then
                 errf = True
@@ -164,7 +164,7 @@ Partial Public Class J06001画
         End If
 
         J104803.Text = StrConv(J104803.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J104803.Text) Then
+        If Not Decimal.TryParse(J104803.Text, Nothing) Then
             J104803.Text = 0
             If errf = False Then
                 errf = True
@@ -175,7 +175,7 @@ Partial Public Class J06001画
         End If
 
         J104204.Text = StrConv(J104204.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J104204.Text) Then
+        If Not Decimal.TryParse(J104204.Text, Nothing) Then
             J104204.Text = 0
             If errf = False Then
                 errf = True
@@ -186,7 +186,7 @@ Partial Public Class J06001画
         End If
 
         J104704.Text = StrConv(J104704.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J104704.Text) Then
+        If Not Decimal.TryParse(J104704.Text, Nothing) Then
             J104704.Text = 0
             If errf = False Then
                 errf = True
@@ -197,7 +197,7 @@ Partial Public Class J06001画
         End If
 
         J104804.Text = StrConv(J104804.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J104804.Text) Then
+        If Not Decimal.TryParse(J104804.Text, Nothing) Then
             J104804.Text = 0
             If errf = False Then
                 errf = True
@@ -208,7 +208,7 @@ Partial Public Class J06001画
         End If
 
         J104205.Text = StrConv(J104205.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J104205.Text) Then
+        If Not Decimal.TryParse(J104205.Text, Nothing) Then
             J104205.Text = 0
             If errf = False Then
                 errf = True
@@ -219,7 +219,7 @@ Partial Public Class J06001画
         End If
 
         J104705.Text = StrConv(J104705.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J104705.Text) Then
+        If Not Decimal.TryParse(J104705.Text, Nothing) Then
             J104705.Text = 0
             If errf = False Then
                 errf = True
@@ -230,7 +230,7 @@ Partial Public Class J06001画
         End If
 
         J104805.Text = StrConv(J104805.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J104805.Text) Then
+        If Not Decimal.TryParse(J104805.Text, Nothing) Then
             J104805.Text = 0
             If errf = False Then
                 errf = True
@@ -241,7 +241,7 @@ Partial Public Class J06001画
         End If
 
         J104206.Text = StrConv(J104206.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J104206.Text) Then
+        If Not Decimal.TryParse(J104206.Text, Nothing) Then
             J104206.Text = 0
             If errf = False Then
                 errf = True
@@ -252,7 +252,7 @@ Partial Public Class J06001画
         End If
 
         J104706.Text = StrConv(J104706.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J104706.Text) Then
+        If Not Decimal.TryParse(J104706.Text, Nothing) Then
             J104706.Text = 0
             If errf = False Then
                 errf = True
@@ -263,7 +263,7 @@ Partial Public Class J06001画
         End If
 
         J104806.Text = StrConv(J104806.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J104806.Text) Then
+        If Not Decimal.TryParse(J104806.Text, Nothing) Then
             J104806.Text = 0
             If errf = False Then
                 errf = True
@@ -274,7 +274,7 @@ Partial Public Class J06001画
         End If
 
         J104207.Text = StrConv(J104207.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J104207.Text) Then
+        If Not Decimal.TryParse(J104207.Text, Nothing) Then
             J104207.Text = 0
             If errf = False Then
                 errf = True
@@ -285,7 +285,7 @@ Partial Public Class J06001画
         End If
 
         J104707.Text = StrConv(J104707.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J104707.Text) Then
+        If Not Decimal.TryParse(J104707.Text, Nothing) Then
             J104707.Text = 0
             If errf = False Then
                 errf = True
@@ -296,7 +296,7 @@ Partial Public Class J06001画
         End If
 
         J104807.Text = StrConv(J104807.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J104807.Text) Then
+        If Not Decimal.TryParse(J104807.Text, Nothing) Then
             J104807.Text = 0
             If errf = False Then
                 errf = True
@@ -307,7 +307,7 @@ Partial Public Class J06001画
         End If
 
         J104208.Text = StrConv(J104208.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J104208.Text) Then
+        If Not Decimal.TryParse(J104208.Text, Nothing) Then
             J104208.Text = 0
             If errf = False Then
                 errf = True
@@ -318,7 +318,7 @@ Partial Public Class J06001画
         End If
 
         J104708.Text = StrConv(J104708.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J104708.Text) Then
+        If Not Decimal.TryParse(J104708.Text, Nothing) Then
             J104708.Text = 0
             If errf = False Then
                 errf = True
@@ -329,7 +329,7 @@ Partial Public Class J06001画
         End If
 
         J104808.Text = StrConv(J104808.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J104808.Text) Then
+        If Not Decimal.TryParse(J104808.Text, Nothing) Then
             J104808.Text = 0
             If errf = False Then
                 errf = True
@@ -340,7 +340,7 @@ Partial Public Class J06001画
         End If
 
         J104209.Text = StrConv(J104209.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J104209.Text) Then
+        If Not Decimal.TryParse(J104209.Text, Nothing) Then
             J104209.Text = 0
             If errf = False Then
                 errf = True
@@ -351,7 +351,7 @@ Partial Public Class J06001画
         End If
 
         J104709.Text = StrConv(J104709.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J104709.Text) Then
+        If Not Decimal.TryParse(J104709.Text, Nothing) Then
             J104709.Text = 0
             If errf = False Then
                 errf = True
@@ -362,7 +362,7 @@ Partial Public Class J06001画
         End If
 
         J104809.Text = StrConv(J104809.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J104809.Text) Then
+        If Not Decimal.TryParse(J104809.Text, Nothing) Then
             J104809.Text = 0
             If errf = False Then
                 errf = True
@@ -373,7 +373,7 @@ Partial Public Class J06001画
         End If
 
         J104210.Text = StrConv(J104210.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J104210.Text) Then
+        If Not Decimal.TryParse(J104210.Text, Nothing) Then
             J104210.Text = 0
             If errf = False Then
                 errf = True
@@ -384,7 +384,7 @@ Partial Public Class J06001画
         End If
 
         J104710.Text = StrConv(J104710.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J104710.Text) Then
+        If Not Decimal.TryParse(J104710.Text, Nothing) Then
             J104710.Text = 0
             If errf = False Then
                 errf = True
@@ -395,7 +395,7 @@ Partial Public Class J06001画
         End If
 
         J104810.Text = StrConv(J104810.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J104810.Text) Then
+        If Not Decimal.TryParse(J104810.Text, Nothing) Then
             J104810.Text = 0
             If errf = False Then
                 errf = True
@@ -406,7 +406,7 @@ Partial Public Class J06001画
         End If
 
         J104211.Text = StrConv(J104211.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J104211.Text) Then
+        If Not Decimal.TryParse(J104211.Text, Nothing) Then
             J104211.Text = 0
             If errf = False Then
                 errf = True
@@ -417,7 +417,7 @@ Partial Public Class J06001画
         End If
 
         J104711.Text = StrConv(J104711.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J104711.Text) Then
+        If Not Decimal.TryParse(J104711.Text, Nothing) Then
             J104711.Text = 0
             If errf = False Then
                 errf = True
@@ -428,7 +428,7 @@ Partial Public Class J06001画
         End If
 
         J104811.Text = StrConv(J104811.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J104811.Text) Then
+        If Not Decimal.TryParse(J104811.Text, Nothing) Then
             J104811.Text = 0
             If errf = False Then
                 errf = True
@@ -439,7 +439,7 @@ Partial Public Class J06001画
         End If
 
         J104212.Text = StrConv(J104212.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J104212.Text) Then
+        If Not Decimal.TryParse(J104212.Text, Nothing) Then
             J104212.Text = 0
             If errf = False Then
                 errf = True
@@ -450,7 +450,7 @@ Partial Public Class J06001画
         End If
 
         J104712.Text = StrConv(J104712.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J104712.Text) Then
+        If Not Decimal.TryParse(J104712.Text, Nothing) Then
             J104712.Text = 0
             If errf = False Then
                 errf = True
@@ -461,7 +461,7 @@ Partial Public Class J06001画
         End If
 
         J104812.Text = StrConv(J104812.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J104812.Text) Then
+        If Not Decimal.TryParse(J104812.Text, Nothing) Then
             J104812.Text = 0
             If errf = False Then
                 errf = True
@@ -472,7 +472,7 @@ Partial Public Class J06001画
         End If
 
         J104213.Text = StrConv(J104213.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J104213.Text) Then
+        If Not Decimal.TryParse(J104213.Text, Nothing) Then
             J104213.Text = 0
             If errf = False Then
                 errf = True
@@ -483,7 +483,7 @@ Partial Public Class J06001画
         End If
 
         J104713.Text = StrConv(J104713.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J104713.Text) Then
+        If Not Decimal.TryParse(J104713.Text, Nothing) Then
             J104713.Text = 0
             If errf = False Then
                 errf = True
@@ -494,7 +494,7 @@ Partial Public Class J06001画
         End If
 
         J104813.Text = StrConv(J104813.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J104813.Text) Then
+        If Not Decimal.TryParse(J104813.Text, Nothing) Then
             J104813.Text = 0
             If errf = False Then
                 errf = True
@@ -505,7 +505,7 @@ Partial Public Class J06001画
         End If
 
         J104214.Text = StrConv(J104214.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J104214.Text) Then
+        If Not Decimal.TryParse(J104214.Text, Nothing) Then
             J104214.Text = 0
             If errf = False Then
                 errf = True
@@ -516,7 +516,7 @@ Partial Public Class J06001画
         End If
 
         J104714.Text = StrConv(J104714.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J104714.Text) Then
+        If Not Decimal.TryParse(J104714.Text, Nothing) Then
             J104714.Text = 0
             If errf = False Then
                 errf = True
@@ -527,7 +527,7 @@ Partial Public Class J06001画
         End If
 
         J104814.Text = StrConv(J104814.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J104814.Text) Then
+        If Not Decimal.TryParse(J104814.Text, Nothing) Then
             J104814.Text = 0
             If errf = False Then
                 errf = True
@@ -538,7 +538,7 @@ Partial Public Class J06001画
         End If
 
         J104215.Text = StrConv(J104215.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J104215.Text) Then
+        If Not Decimal.TryParse(J104215.Text, Nothing) Then
             J104215.Text = 0
             If errf = False Then
                 errf = True
@@ -549,7 +549,7 @@ Partial Public Class J06001画
         End If
 
         J104715.Text = StrConv(J104715.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J104715.Text) Then
+        If Not Decimal.TryParse(J104715.Text, Nothing) Then
             J104715.Text = 0
             If errf = False Then
                 errf = True
@@ -560,7 +560,7 @@ Partial Public Class J06001画
         End If
 
         J104815.Text = StrConv(J104815.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J104815.Text) Then
+        If Not Decimal.TryParse(J104815.Text, Nothing) Then
             J104815.Text = 0
             If errf = False Then
                 errf = True
@@ -571,7 +571,7 @@ Partial Public Class J06001画
         End If
 
         J1212.Text = StrConv(J1212.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J1212.Text) Then
+        If Not Decimal.TryParse(J1212.Text, Nothing) Then
             J1212.Text = 0
             If errf = False Then
                 errf = True
@@ -582,7 +582,7 @@ Partial Public Class J06001画
         End If
 
         J1217.Text = StrConv(J1217.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J1217.Text) Then
+        If Not Decimal.TryParse(J1217.Text, Nothing) Then
             J1217.Text = 0
             If errf = False Then
                 errf = True
@@ -593,7 +593,7 @@ Partial Public Class J06001画
         End If
 
         J1218.Text = StrConv(J1218.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J1218.Text) Then
+        If Not Decimal.TryParse(J1218.Text, Nothing) Then
             J1218.Text = 0
             If errf = False Then
                 errf = True
@@ -604,7 +604,7 @@ Partial Public Class J06001画
         End If
 
         J204201.Text = StrConv(J204201.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J204201.Text) Then
+        If Not Decimal.TryParse(J204201.Text, Nothing) Then
             J204201.Text = 0
             If errf = False Then
                 errf = True
@@ -615,7 +615,7 @@ Partial Public Class J06001画
         End If
 
         J204701.Text = StrConv(J204701.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J204701.Text) Then
+        If Not Decimal.TryParse(J204701.Text, Nothing) Then
             J204701.Text = 0
             If errf = False Then
                 errf = True
@@ -626,7 +626,7 @@ Partial Public Class J06001画
         End If
 
         J204801.Text = StrConv(J204801.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J204801.Text) Then
+        If Not Decimal.TryParse(J204801.Text, Nothing) Then
             J204801.Text = 0
             If errf = False Then
                 errf = True
@@ -637,7 +637,7 @@ Partial Public Class J06001画
         End If
 
         J204202.Text = StrConv(J204202.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J204202.Text) Then
+        If Not Decimal.TryParse(J204202.Text, Nothing) Then
             J204202.Text = 0
             If errf = False Then
                 errf = True
@@ -648,7 +648,7 @@ Partial Public Class J06001画
         End If
 
         J204702.Text = StrConv(J204702.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J204702.Text) Then
+        If Not Decimal.TryParse(J204702.Text, Nothing) Then
             J204702.Text = 0
             If errf = False Then
                 errf = True
@@ -659,7 +659,7 @@ Partial Public Class J06001画
         End If
 
         J204802.Text = StrConv(J204802.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J204802.Text) Then
+        If Not Decimal.TryParse(J204802.Text, Nothing) Then
             J204802.Text = 0
             If errf = False Then
                 errf = True
@@ -670,7 +670,7 @@ Partial Public Class J06001画
         End If
 
         J204203.Text = StrConv(J204203.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J204203.Text) Then
+        If Not Decimal.TryParse(J204203.Text, Nothing) Then
             J204203.Text = 0
             If errf = False Then
                 errf = True
@@ -681,7 +681,7 @@ Partial Public Class J06001画
         End If
 
         J204703.Text = StrConv(J204703.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J204703.Text) Then
+        If Not Decimal.TryParse(J204703.Text, Nothing) Then
             J204703.Text = 0
             If errf = False Then
                 errf = True
@@ -692,7 +692,7 @@ Partial Public Class J06001画
         End If
 
         J204803.Text = StrConv(J204803.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J204803.Text) Then
+        If Not Decimal.TryParse(J204803.Text, Nothing) Then
             J204803.Text = 0
             If errf = False Then
                 errf = True
@@ -703,7 +703,7 @@ Partial Public Class J06001画
         End If
 
         J204204.Text = StrConv(J204204.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J204204.Text) Then
+        If Not Decimal.TryParse(J204204.Text, Nothing) Then
             J204204.Text = 0
             If errf = False Then
                 errf = True
@@ -714,7 +714,7 @@ Partial Public Class J06001画
         End If
 
         J204704.Text = StrConv(J204704.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J204704.Text) Then
+        If Not Decimal.TryParse(J204704.Text, Nothing) Then
             J204704.Text = 0
             If errf = False Then
                 errf = True
@@ -725,7 +725,7 @@ Partial Public Class J06001画
         End If
 
         J204804.Text = StrConv(J204804.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J204804.Text) Then
+        If Not Decimal.TryParse(J204804.Text, Nothing) Then
             J204804.Text = 0
             If errf = False Then
                 errf = True
@@ -736,7 +736,7 @@ Partial Public Class J06001画
         End If
 
         J204205.Text = StrConv(J204205.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J204205.Text) Then
+        If Not Decimal.TryParse(J204205.Text, Nothing) Then
             J204205.Text = 0
             If errf = False Then
                 errf = True
@@ -747,7 +747,7 @@ Partial Public Class J06001画
         End If
 
         J204705.Text = StrConv(J204705.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J204705.Text) Then
+        If Not Decimal.TryParse(J204705.Text, Nothing) Then
             J204705.Text = 0
             If errf = False Then
                 errf = True
@@ -758,7 +758,7 @@ Partial Public Class J06001画
         End If
 
         J204805.Text = StrConv(J204805.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J204805.Text) Then
+        If Not Decimal.TryParse(J204805.Text, Nothing) Then
             J204805.Text = 0
             If errf = False Then
                 errf = True
@@ -769,7 +769,7 @@ Partial Public Class J06001画
         End If
 
         J204206.Text = StrConv(J204206.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J204206.Text) Then
+        If Not Decimal.TryParse(J204206.Text, Nothing) Then
             J204206.Text = 0
             If errf = False Then
                 errf = True
@@ -780,7 +780,7 @@ Partial Public Class J06001画
         End If
 
         J204706.Text = StrConv(J204706.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J204706.Text) Then
+        If Not Decimal.TryParse(J204706.Text, Nothing) Then
             J204706.Text = 0
             If errf = False Then
                 errf = True
@@ -791,7 +791,7 @@ Partial Public Class J06001画
         End If
 
         J204806.Text = StrConv(J204806.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J204806.Text) Then
+        If Not Decimal.TryParse(J204806.Text, Nothing) Then
             J204806.Text = 0
             If errf = False Then
                 errf = True
@@ -802,7 +802,7 @@ Partial Public Class J06001画
         End If
 
         J204207.Text = StrConv(J204207.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J204207.Text) Then
+        If Not Decimal.TryParse(J204207.Text, Nothing) Then
             J204207.Text = 0
             If errf = False Then
                 errf = True
@@ -813,7 +813,7 @@ Partial Public Class J06001画
         End If
 
         J204707.Text = StrConv(J204707.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J204707.Text) Then
+        If Not Decimal.TryParse(J204707.Text, Nothing) Then
             J204707.Text = 0
             If errf = False Then
                 errf = True
@@ -824,7 +824,7 @@ Partial Public Class J06001画
         End If
 
         J204807.Text = StrConv(J204807.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J204807.Text) Then
+        If Not Decimal.TryParse(J204807.Text, Nothing) Then
             J204807.Text = 0
             If errf = False Then
                 errf = True
@@ -835,7 +835,7 @@ Partial Public Class J06001画
         End If
 
         J204208.Text = StrConv(J204208.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J204208.Text) Then
+        If Not Decimal.TryParse(J204208.Text, Nothing) Then
             J204208.Text = 0
             If errf = False Then
                 errf = True
@@ -846,7 +846,7 @@ Partial Public Class J06001画
         End If
 
         J204708.Text = StrConv(J204708.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J204708.Text) Then
+        If Not Decimal.TryParse(J204708.Text, Nothing) Then
             J204708.Text = 0
             If errf = False Then
                 errf = True
@@ -857,7 +857,7 @@ Partial Public Class J06001画
         End If
 
         J204808.Text = StrConv(J204808.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J204808.Text) Then
+        If Not Decimal.TryParse(J204808.Text, Nothing) Then
             J204808.Text = 0
             If errf = False Then
                 errf = True
@@ -868,7 +868,7 @@ Partial Public Class J06001画
         End If
 
         J204209.Text = StrConv(J204209.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J204209.Text) Then
+        If Not Decimal.TryParse(J204209.Text, Nothing) Then
             J204209.Text = 0
             If errf = False Then
                 errf = True
@@ -879,7 +879,7 @@ Partial Public Class J06001画
         End If
 
         J204709.Text = StrConv(J204709.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J204709.Text) Then
+        If Not Decimal.TryParse(J204709.Text, Nothing) Then
             J204709.Text = 0
             If errf = False Then
                 errf = True
@@ -890,7 +890,7 @@ Partial Public Class J06001画
         End If
 
         J204809.Text = StrConv(J204809.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J204809.Text) Then
+        If Not Decimal.TryParse(J204809.Text, Nothing) Then
             J204809.Text = 0
             If errf = False Then
                 errf = True
@@ -901,7 +901,7 @@ Partial Public Class J06001画
         End If
 
         J204210.Text = StrConv(J204210.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J204210.Text) Then
+        If Not Decimal.TryParse(J204210.Text, Nothing) Then
             J204210.Text = 0
             If errf = False Then
                 errf = True
@@ -912,7 +912,7 @@ Partial Public Class J06001画
         End If
 
         J204710.Text = StrConv(J204710.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J204710.Text) Then
+        If Not Decimal.TryParse(J204710.Text, Nothing) Then
             J204710.Text = 0
             If errf = False Then
                 errf = True
@@ -923,7 +923,7 @@ Partial Public Class J06001画
         End If
 
         J204810.Text = StrConv(J204810.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J204810.Text) Then
+        If Not Decimal.TryParse(J204810.Text, Nothing) Then
             J204810.Text = 0
             If errf = False Then
                 errf = True
@@ -934,7 +934,7 @@ Partial Public Class J06001画
         End If
 
         J204211.Text = StrConv(J204211.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J204211.Text) Then
+        If Not Decimal.TryParse(J204211.Text, Nothing) Then
             J204211.Text = 0
             If errf = False Then
                 errf = True
@@ -945,7 +945,7 @@ Partial Public Class J06001画
         End If
 
         J204711.Text = StrConv(J204711.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J204711.Text) Then
+        If Not Decimal.TryParse(J204711.Text, Nothing) Then
             J204711.Text = 0
             If errf = False Then
                 errf = True
@@ -956,7 +956,7 @@ Partial Public Class J06001画
         End If
 
         J204811.Text = StrConv(J204811.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J204811.Text) Then
+        If Not Decimal.TryParse(J204811.Text, Nothing) Then
             J204811.Text = 0
             If errf = False Then
                 errf = True
@@ -967,7 +967,7 @@ Partial Public Class J06001画
         End If
 
         J204212.Text = StrConv(J204212.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J204212.Text) Then
+        If Not Decimal.TryParse(J204212.Text, Nothing) Then
             J204212.Text = 0
             If errf = False Then
                 errf = True
@@ -978,7 +978,7 @@ Partial Public Class J06001画
         End If
 
         J204712.Text = StrConv(J204712.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J204712.Text) Then
+        If Not Decimal.TryParse(J204712.Text, Nothing) Then
             J204712.Text = 0
             If errf = False Then
                 errf = True
@@ -989,7 +989,7 @@ Partial Public Class J06001画
         End If
 
         J204812.Text = StrConv(J204812.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J204812.Text) Then
+        If Not Decimal.TryParse(J204812.Text, Nothing) Then
             J204812.Text = 0
             If errf = False Then
                 errf = True
@@ -1000,7 +1000,7 @@ Partial Public Class J06001画
         End If
 
         J204213.Text = StrConv(J204213.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J204213.Text) Then
+        If Not Decimal.TryParse(J204213.Text, Nothing) Then
             J204213.Text = 0
             If errf = False Then
                 errf = True
@@ -1011,7 +1011,7 @@ Partial Public Class J06001画
         End If
 
         J204713.Text = StrConv(J204713.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J204713.Text) Then
+        If Not Decimal.TryParse(J204713.Text, Nothing) Then
             J204713.Text = 0
             If errf = False Then
                 errf = True
@@ -1022,7 +1022,7 @@ Partial Public Class J06001画
         End If
 
         J204813.Text = StrConv(J204813.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J204813.Text) Then
+        If Not Decimal.TryParse(J204813.Text, Nothing) Then
             J204813.Text = 0
             If errf = False Then
                 errf = True
@@ -1033,7 +1033,7 @@ Partial Public Class J06001画
         End If
 
         J204214.Text = StrConv(J204214.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J204214.Text) Then
+        If Not Decimal.TryParse(J204214.Text, Nothing) Then
             J204214.Text = 0
             If errf = False Then
                 errf = True
@@ -1044,7 +1044,7 @@ Partial Public Class J06001画
         End If
 
         J204714.Text = StrConv(J204714.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J204714.Text) Then
+        If Not Decimal.TryParse(J204714.Text, Nothing) Then
             J204714.Text = 0
             If errf = False Then
                 errf = True
@@ -1055,7 +1055,7 @@ Partial Public Class J06001画
         End If
 
         J204814.Text = StrConv(J204814.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J204814.Text) Then
+        If Not Decimal.TryParse(J204814.Text, Nothing) Then
             J204814.Text = 0
             If errf = False Then
                 errf = True
@@ -1066,7 +1066,7 @@ Partial Public Class J06001画
         End If
 
         J204215.Text = StrConv(J204215.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J204215.Text) Then
+        If Not Decimal.TryParse(J204215.Text, Nothing) Then
             J204215.Text = 0
             If errf = False Then
                 errf = True
@@ -1077,7 +1077,7 @@ Partial Public Class J06001画
         End If
 
         J204715.Text = StrConv(J204715.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J204715.Text) Then
+        If Not Decimal.TryParse(J204715.Text, Nothing) Then
             J204715.Text = 0
             If errf = False Then
                 errf = True
@@ -1088,7 +1088,7 @@ Partial Public Class J06001画
         End If
 
         J204815.Text = StrConv(J204815.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J204815.Text) Then
+        If Not Decimal.TryParse(J204815.Text, Nothing) Then
             J204815.Text = 0
             If errf = False Then
                 errf = True
@@ -1099,7 +1099,7 @@ Partial Public Class J06001画
         End If
 
         J2212.Text = StrConv(J2212.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J2212.Text) Then
+        If Not Decimal.TryParse(J2212.Text, Nothing) Then
             J2212.Text = 0
             If errf = False Then
                 errf = True
@@ -1110,7 +1110,7 @@ Partial Public Class J06001画
         End If
 
         J2217.Text = StrConv(J2217.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J2217.Text) Then
+        If Not Decimal.TryParse(J2217.Text, Nothing) Then
             J2217.Text = 0
             If errf = False Then
                 errf = True
@@ -1121,7 +1121,7 @@ Partial Public Class J06001画
         End If
 
         J2218.Text = StrConv(J2218.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J2218.Text) Then
+        If Not Decimal.TryParse(J2218.Text, Nothing) Then
             J2218.Text = 0
             If errf = False Then
                 errf = True
@@ -1132,7 +1132,7 @@ Partial Public Class J06001画
         End If
 
         J304201.Text = StrConv(J304201.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J304201.Text) Then
+        If Not Decimal.TryParse(J304201.Text, Nothing) Then
             J304201.Text = 0
             If errf = False Then
                 errf = True
@@ -1143,7 +1143,7 @@ Partial Public Class J06001画
         End If
 
         J304701.Text = StrConv(J304701.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J304701.Text) Then
+        If Not Decimal.TryParse(J304701.Text, Nothing) Then
             J304701.Text = 0
             If errf = False Then
                 errf = True
@@ -1154,7 +1154,7 @@ Partial Public Class J06001画
         End If
 
         J304801.Text = StrConv(J304801.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J304801.Text) Then
+        If Not Decimal.TryParse(J304801.Text, Nothing) Then
             J304801.Text = 0
             If errf = False Then
                 errf = True
@@ -1165,7 +1165,7 @@ Partial Public Class J06001画
         End If
 
         J304202.Text = StrConv(J304202.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J304202.Text) Then
+        If Not Decimal.TryParse(J304202.Text, Nothing) Then
             J304202.Text = 0
             If errf = False Then
                 errf = True
@@ -1176,7 +1176,7 @@ Partial Public Class J06001画
         End If
 
         J304702.Text = StrConv(J304702.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J304702.Text) Then
+        If Not Decimal.TryParse(J304702.Text, Nothing) Then
             J304702.Text = 0
             If errf = False Then
                 errf = True
@@ -1187,7 +1187,7 @@ Partial Public Class J06001画
         End If
 
         J304802.Text = StrConv(J304802.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J304802.Text) Then
+        If Not Decimal.TryParse(J304802.Text, Nothing) Then
             J304802.Text = 0
             If errf = False Then
                 errf = True
@@ -1198,7 +1198,7 @@ Partial Public Class J06001画
         End If
 
         J304203.Text = StrConv(J304203.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J304203.Text) Then
+        If Not Decimal.TryParse(J304203.Text, Nothing) Then
             J304203.Text = 0
             If errf = False Then
                 errf = True
@@ -1209,7 +1209,7 @@ Partial Public Class J06001画
         End If
 
         J304703.Text = StrConv(J304703.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J304703.Text) Then
+        If Not Decimal.TryParse(J304703.Text, Nothing) Then
             J304703.Text = 0
             If errf = False Then
                 errf = True
@@ -1220,7 +1220,7 @@ Partial Public Class J06001画
         End If
 
         J304803.Text = StrConv(J304803.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J304803.Text) Then
+        If Not Decimal.TryParse(J304803.Text, Nothing) Then
             J304803.Text = 0
             If errf = False Then
                 errf = True
@@ -1231,7 +1231,7 @@ Partial Public Class J06001画
         End If
 
         J304204.Text = StrConv(J304204.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J304204.Text) Then
+        If Not Decimal.TryParse(J304204.Text, Nothing) Then
             J304204.Text = 0
             If errf = False Then
                 errf = True
@@ -1242,7 +1242,7 @@ Partial Public Class J06001画
         End If
 
         J304704.Text = StrConv(J304704.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J304704.Text) Then
+        If Not Decimal.TryParse(J304704.Text, Nothing) Then
             J304704.Text = 0
             If errf = False Then
                 errf = True
@@ -1253,7 +1253,7 @@ Partial Public Class J06001画
         End If
 
         J304804.Text = StrConv(J304804.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J304804.Text) Then
+        If Not Decimal.TryParse(J304804.Text, Nothing) Then
             J304804.Text = 0
             If errf = False Then
                 errf = True
@@ -1264,7 +1264,7 @@ Partial Public Class J06001画
         End If
 
         J304205.Text = StrConv(J304205.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J304205.Text) Then
+        If Not Decimal.TryParse(J304205.Text, Nothing) Then
             J304205.Text = 0
             If errf = False Then
                 errf = True
@@ -1275,7 +1275,7 @@ Partial Public Class J06001画
         End If
 
         J304705.Text = StrConv(J304705.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J304705.Text) Then
+        If Not Decimal.TryParse(J304705.Text, Nothing) Then
             J304705.Text = 0
             If errf = False Then
                 errf = True
@@ -1286,7 +1286,7 @@ Partial Public Class J06001画
         End If
 
         J304805.Text = StrConv(J304805.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J304805.Text) Then
+        If Not Decimal.TryParse(J304805.Text, Nothing) Then
             J304805.Text = 0
             If errf = False Then
                 errf = True
@@ -1297,7 +1297,7 @@ Partial Public Class J06001画
         End If
 
         J304206.Text = StrConv(J304206.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J304206.Text) Then
+        If Not Decimal.TryParse(J304206.Text, Nothing) Then
             J304206.Text = 0
             If errf = False Then
                 errf = True
@@ -1308,7 +1308,7 @@ Partial Public Class J06001画
         End If
 
         J304706.Text = StrConv(J304706.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J304706.Text) Then
+        If Not Decimal.TryParse(J304706.Text, Nothing) Then
             J304706.Text = 0
             If errf = False Then
                 errf = True
@@ -1319,7 +1319,7 @@ Partial Public Class J06001画
         End If
 
         J304806.Text = StrConv(J304806.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J304806.Text) Then
+        If Not Decimal.TryParse(J304806.Text, Nothing) Then
             J304806.Text = 0
             If errf = False Then
                 errf = True
@@ -1330,7 +1330,7 @@ Partial Public Class J06001画
         End If
 
         J304207.Text = StrConv(J304207.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J304207.Text) Then
+        If Not Decimal.TryParse(J304207.Text, Nothing) Then
             J304207.Text = 0
             If errf = False Then
                 errf = True
@@ -1341,7 +1341,7 @@ Partial Public Class J06001画
         End If
 
         J304707.Text = StrConv(J304707.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J304707.Text) Then
+        If Not Decimal.TryParse(J304707.Text, Nothing) Then
             J304707.Text = 0
             If errf = False Then
                 errf = True
@@ -1352,7 +1352,7 @@ Partial Public Class J06001画
         End If
 
         J304807.Text = StrConv(J304807.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J304807.Text) Then
+        If Not Decimal.TryParse(J304807.Text, Nothing) Then
             J304807.Text = 0
             If errf = False Then
                 errf = True
@@ -1363,7 +1363,7 @@ Partial Public Class J06001画
         End If
 
         J304208.Text = StrConv(J304208.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J304208.Text) Then
+        If Not Decimal.TryParse(J304208.Text, Nothing) Then
             J304208.Text = 0
             If errf = False Then
                 errf = True
@@ -1374,7 +1374,7 @@ Partial Public Class J06001画
         End If
 
         J304708.Text = StrConv(J304708.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J304708.Text) Then
+        If Not Decimal.TryParse(J304708.Text, Nothing) Then
             J304708.Text = 0
             If errf = False Then
                 errf = True
@@ -1385,7 +1385,7 @@ Partial Public Class J06001画
         End If
 
         J304808.Text = StrConv(J304808.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J304808.Text) Then
+        If Not Decimal.TryParse(J304808.Text, Nothing) Then
             J304808.Text = 0
             If errf = False Then
                 errf = True
@@ -1396,7 +1396,7 @@ Partial Public Class J06001画
         End If
 
         J304209.Text = StrConv(J304209.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J304209.Text) Then
+        If Not Decimal.TryParse(J304209.Text, Nothing) Then
             J304209.Text = 0
             If errf = False Then
                 errf = True
@@ -1407,7 +1407,7 @@ Partial Public Class J06001画
         End If
 
         J304709.Text = StrConv(J304709.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J304709.Text) Then
+        If Not Decimal.TryParse(J304709.Text, Nothing) Then
             J304709.Text = 0
             If errf = False Then
                 errf = True
@@ -1418,7 +1418,7 @@ Partial Public Class J06001画
         End If
 
         J304809.Text = StrConv(J304809.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J304809.Text) Then
+        If Not Decimal.TryParse(J304809.Text, Nothing) Then
             J304809.Text = 0
             If errf = False Then
                 errf = True
@@ -1429,7 +1429,7 @@ Partial Public Class J06001画
         End If
 
         J3212.Text = StrConv(J3212.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J3212.Text) Then
+        If Not Decimal.TryParse(J3212.Text, Nothing) Then
             J3212.Text = 0
             If errf = False Then
                 errf = True
@@ -1440,7 +1440,7 @@ Partial Public Class J06001画
         End If
 
         J3217.Text = StrConv(J3217.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J3217.Text) Then
+        If Not Decimal.TryParse(J3217.Text, Nothing) Then
             J3217.Text = 0
             If errf = False Then
                 errf = True
@@ -1451,7 +1451,7 @@ Partial Public Class J06001画
         End If
 
         J3218.Text = StrConv(J3218.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J3218.Text) Then
+        If Not Decimal.TryParse(J3218.Text, Nothing) Then
             J3218.Text = 0
             If errf = False Then
                 errf = True
@@ -1462,7 +1462,7 @@ Partial Public Class J06001画
         End If
 
         J404201.Text = StrConv(J404201.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J404201.Text) Then
+        If Not Decimal.TryParse(J404201.Text, Nothing) Then
             J404201.Text = 0
             If errf = False Then
                 errf = True
@@ -1473,7 +1473,7 @@ Partial Public Class J06001画
         End If
 
         J404701.Text = StrConv(J404701.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J404701.Text) Then
+        If Not Decimal.TryParse(J404701.Text, Nothing) Then
             J404701.Text = 0
             If errf = False Then
                 errf = True
@@ -1484,7 +1484,7 @@ Partial Public Class J06001画
         End If
 
         J404801.Text = StrConv(J404801.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J404801.Text) Then
+        If Not Decimal.TryParse(J404801.Text, Nothing) Then
             J404801.Text = 0
             If errf = False Then
                 errf = True
@@ -1495,7 +1495,7 @@ Partial Public Class J06001画
         End If
 
         J404202.Text = StrConv(J404202.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J404202.Text) Then
+        If Not Decimal.TryParse(J404202.Text, Nothing) Then
             J404202.Text = 0
             If errf = False Then
                 errf = True
@@ -1506,7 +1506,7 @@ Partial Public Class J06001画
         End If
 
         J404702.Text = StrConv(J404702.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J404702.Text) Then
+        If Not Decimal.TryParse(J404702.Text, Nothing) Then
             J404702.Text = 0
             If errf = False Then
                 errf = True
@@ -1517,7 +1517,7 @@ Partial Public Class J06001画
         End If
 
         J404802.Text = StrConv(J404802.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J404802.Text) Then
+        If Not Decimal.TryParse(J404802.Text, Nothing) Then
             J404802.Text = 0
             If errf = False Then
                 errf = True
@@ -1528,7 +1528,7 @@ Partial Public Class J06001画
         End If
 
         J404203.Text = StrConv(J404203.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J404203.Text) Then
+        If Not Decimal.TryParse(J404203.Text, Nothing) Then
             J404203.Text = 0
             If errf = False Then
                 errf = True
@@ -1539,7 +1539,7 @@ Partial Public Class J06001画
         End If
 
         J404703.Text = StrConv(J404703.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J404703.Text) Then
+        If Not Decimal.TryParse(J404703.Text, Nothing) Then
             J404703.Text = 0
             If errf = False Then
                 errf = True
@@ -1550,7 +1550,7 @@ Partial Public Class J06001画
         End If
 
         J404803.Text = StrConv(J404803.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J404803.Text) Then
+        If Not Decimal.TryParse(J404803.Text, Nothing) Then
             J404803.Text = 0
             If errf = False Then
                 errf = True
@@ -1561,7 +1561,7 @@ Partial Public Class J06001画
         End If
 
         J404204.Text = StrConv(J404204.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J404204.Text) Then
+        If Not Decimal.TryParse(J404204.Text, Nothing) Then
             J404204.Text = 0
             If errf = False Then
                 errf = True
@@ -1572,7 +1572,7 @@ Partial Public Class J06001画
         End If
 
         J404704.Text = StrConv(J404704.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J404704.Text) Then
+        If Not Decimal.TryParse(J404704.Text, Nothing) Then
             J404704.Text = 0
             If errf = False Then
                 errf = True
@@ -1583,7 +1583,7 @@ Partial Public Class J06001画
         End If
 
         J404804.Text = StrConv(J404804.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J404804.Text) Then
+        If Not Decimal.TryParse(J404804.Text, Nothing) Then
             J404804.Text = 0
             If errf = False Then
                 errf = True
@@ -1594,7 +1594,7 @@ Partial Public Class J06001画
         End If
 
         J404205.Text = StrConv(J404205.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J404205.Text) Then
+        If Not Decimal.TryParse(J404205.Text, Nothing) Then
             J404205.Text = 0
             If errf = False Then
                 errf = True
@@ -1605,7 +1605,7 @@ Partial Public Class J06001画
         End If
 
         J404705.Text = StrConv(J404705.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J404705.Text) Then
+        If Not Decimal.TryParse(J404705.Text, Nothing) Then
             J404705.Text = 0
             If errf = False Then
                 errf = True
@@ -1616,7 +1616,7 @@ Partial Public Class J06001画
         End If
 
         J404805.Text = StrConv(J404805.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J404805.Text) Then
+        If Not Decimal.TryParse(J404805.Text, Nothing) Then
             J404805.Text = 0
             If errf = False Then
                 errf = True
@@ -1627,7 +1627,7 @@ Partial Public Class J06001画
         End If
 
         J404206.Text = StrConv(J404206.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J404206.Text) Then
+        If Not Decimal.TryParse(J404206.Text, Nothing) Then
             J404206.Text = 0
             If errf = False Then
                 errf = True
@@ -1638,7 +1638,7 @@ Partial Public Class J06001画
         End If
 
         J404706.Text = StrConv(J404706.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J404706.Text) Then
+        If Not Decimal.TryParse(J404706.Text, Nothing) Then
             J404706.Text = 0
             If errf = False Then
                 errf = True
@@ -1649,7 +1649,7 @@ Partial Public Class J06001画
         End If
 
         J404806.Text = StrConv(J404806.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J404806.Text) Then
+        If Not Decimal.TryParse(J404806.Text, Nothing) Then
             J404806.Text = 0
             If errf = False Then
                 errf = True
@@ -1660,7 +1660,7 @@ Partial Public Class J06001画
         End If
 
         J404207.Text = StrConv(J404207.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J404207.Text) Then
+        If Not Decimal.TryParse(J404207.Text, Nothing) Then
             J404207.Text = 0
             If errf = False Then
                 errf = True
@@ -1671,7 +1671,7 @@ Partial Public Class J06001画
         End If
 
         J404707.Text = StrConv(J404707.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J404707.Text) Then
+        If Not Decimal.TryParse(J404707.Text, Nothing) Then
             J404707.Text = 0
             If errf = False Then
                 errf = True
@@ -1682,7 +1682,7 @@ Partial Public Class J06001画
         End If
 
         J404807.Text = StrConv(J404807.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J404807.Text) Then
+        If Not Decimal.TryParse(J404807.Text, Nothing) Then
             J404807.Text = 0
             If errf = False Then
                 errf = True
@@ -1693,7 +1693,7 @@ Partial Public Class J06001画
         End If
 
         J404208.Text = StrConv(J404208.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J404208.Text) Then
+        If Not Decimal.TryParse(J404208.Text, Nothing) Then
             J404208.Text = 0
             If errf = False Then
                 errf = True
@@ -1704,7 +1704,7 @@ Partial Public Class J06001画
         End If
 
         J404708.Text = StrConv(J404708.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J404708.Text) Then
+        If Not Decimal.TryParse(J404708.Text, Nothing) Then
             J404708.Text = 0
             If errf = False Then
                 errf = True
@@ -1715,7 +1715,7 @@ Partial Public Class J06001画
         End If
 
         J404808.Text = StrConv(J404808.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J404808.Text) Then
+        If Not Decimal.TryParse(J404808.Text, Nothing) Then
             J404808.Text = 0
             If errf = False Then
                 errf = True
@@ -1726,7 +1726,7 @@ Partial Public Class J06001画
         End If
 
         J404209.Text = StrConv(J404209.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J404209.Text) Then
+        If Not Decimal.TryParse(J404209.Text, Nothing) Then
             J404209.Text = 0
             If errf = False Then
                 errf = True
@@ -1737,7 +1737,7 @@ Partial Public Class J06001画
         End If
 
         J404709.Text = StrConv(J404709.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J404709.Text) Then
+        If Not Decimal.TryParse(J404709.Text, Nothing) Then
             J404709.Text = 0
             If errf = False Then
                 errf = True
@@ -1748,7 +1748,7 @@ Partial Public Class J06001画
         End If
 
         J404809.Text = StrConv(J404809.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J404809.Text) Then
+        If Not Decimal.TryParse(J404809.Text, Nothing) Then
             J404809.Text = 0
             If errf = False Then
                 errf = True
@@ -1759,7 +1759,7 @@ Partial Public Class J06001画
         End If
 
         J4212.Text = StrConv(J4212.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J4212.Text) Then
+        If Not Decimal.TryParse(J4212.Text, Nothing) Then
             J4212.Text = 0
             If errf = False Then
                 errf = True
@@ -1770,7 +1770,7 @@ Partial Public Class J06001画
         End If
 
         J4217.Text = StrConv(J4217.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J4217.Text) Then
+        If Not Decimal.TryParse(J4217.Text, Nothing) Then
             J4217.Text = 0
             If errf = False Then
                 errf = True
@@ -1781,7 +1781,7 @@ Partial Public Class J06001画
         End If
 
         J4218.Text = StrConv(J4218.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J4218.Text) Then
+        If Not Decimal.TryParse(J4218.Text, Nothing) Then
             J4218.Text = 0
             If errf = False Then
                 errf = True
@@ -1794,7 +1794,7 @@ Partial Public Class J06001画
         ' These four boxes are checked last, so they get the focus only when every box above them
         ' is valid.
         J1191.Text = StrConv(J1191.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J1191.Text) Then
+        If Not Decimal.TryParse(J1191.Text, Nothing) Then
             J1191.Text = 0
             If errf = False Then
                 errf = True
@@ -1805,7 +1805,7 @@ Partial Public Class J06001画
         End If
 
         J2191.Text = StrConv(J2191.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J2191.Text) Then
+        If Not Decimal.TryParse(J2191.Text, Nothing) Then
             J2191.Text = 0
             If errf = False Then
                 errf = True
@@ -1816,7 +1816,7 @@ Partial Public Class J06001画
         End If
 
         J3191.Text = StrConv(J3191.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J3191.Text) Then
+        If Not Decimal.TryParse(J3191.Text, Nothing) Then
             J3191.Text = 0
             If errf = False Then
                 errf = True
@@ -1827,7 +1827,7 @@ Partial Public Class J06001画
         End If
 
         J4191.Text = StrConv(J4191.Text, VbStrConv.Narrow) '全角を半角変換
-        If Not IsNumeric(J4191.Text) Then
+        If Not Decimal.TryParse(J4191.Text, Nothing) Then
             J4191.Text = 0
             If errf = False Then
                 errf = True

@@ -20,12 +20,12 @@ Partial Public Class J06002画
         Dim errTarget As TextBox = Nothing
 
         ' Wide (full-width) characters are converted to narrow ones before the numeric test, so
-        ' digits typed in full-width form can pass IsNumeric and Decimal.Parse. The converted text
+        ' digits typed in full-width form can pass Decimal.TryParse and Decimal.Parse. The converted text
         ' is written back to the box even when it turns out to be invalid.
         J0011.Text = StrConv(J0011.Text, VbStrConv.Narrow)
         ' An empty box fails this test. A blank field is therefore treated as an error and reset
         ' to zero, the same as text that is not a number.
-        If Not IsNumeric(J0011.Text) Then
+        If Not Decimal.TryParse(J0011.Text, Nothing) Then
             ' The Integer 0 is converted implicitly to the string "0", which relies on Option
             ' Strict being off. The box then shows "0" instead of the rejected text.
             J0011.Text = 0
@@ -47,7 +47,7 @@ Partial Public Class J06002画
             J0011.Text = String.Format("{0:###,###,###,##0}", CDec(J0011.Text))
         End If
         J0015.Text = StrConv(J0015.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0015.Text) Then
+        If Not Decimal.TryParse(J0015.Text, Nothing) Then
             J0015.Text = 0
             If errflg = False Then
                 errflg = True
@@ -57,7 +57,7 @@ Partial Public Class J06002画
             J0015.Text = String.Format("{0:###,###,###,##0}", CDec(J0015.Text))
         End If
         J0022.Text = StrConv(J0022.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0022.Text) Then
+        If Not Decimal.TryParse(J0022.Text, Nothing) Then
             J0022.Text = 0
             If errflg = False Then
                 errflg = True
@@ -69,7 +69,7 @@ Partial Public Class J06002画
         ' The same narrow, test, reset and format steps repeat for each field. A new field needs
         ' its own block in the position that matches the focus priority it should have.
         J1212.Text = StrConv(J1212.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J1212.Text) Then
+        If Not Decimal.TryParse(J1212.Text, Nothing) Then
             J1212.Text = 0
             If errflg = False Then
                 errflg = True
@@ -79,7 +79,7 @@ Partial Public Class J06002画
             J1212.Text = String.Format("{0:###,###,###,##0}", CDec(J1212.Text))
         End If
         J1217.Text = StrConv(J1217.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J1217.Text) Then
+        If Not Decimal.TryParse(J1217.Text, Nothing) Then
             J1217.Text = 0
             If errflg = False Then
                 errflg = True
@@ -89,7 +89,7 @@ Partial Public Class J06002画
             J1217.Text = String.Format("{0:###,###,###,##0}", CDec(J1217.Text))
         End If
         J1218.Text = StrConv(J1218.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J1218.Text) Then
+        If Not Decimal.TryParse(J1218.Text, Nothing) Then
             J1218.Text = 0
             If errflg = False Then
                 errflg = True
@@ -99,7 +99,7 @@ Partial Public Class J06002画
             J1218.Text = String.Format("{0:###,###,###,##0}", CDec(J1218.Text))
         End If
         J204201.Text = StrConv(J204201.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204201.Text) Then
+        If Not Decimal.TryParse(J204201.Text, Nothing) Then
             J204201.Text = 0
             If errflg = False Then
                 errflg = True
@@ -109,7 +109,7 @@ Partial Public Class J06002画
             J204201.Text = String.Format("{0:###,###,###,##0}", CDec(J204201.Text))
         End If
         J204701.Text = StrConv(J204701.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204701.Text) Then
+        If Not Decimal.TryParse(J204701.Text, Nothing) Then
             J204701.Text = 0
             If errflg = False Then
                 errflg = True
@@ -119,7 +119,7 @@ Partial Public Class J06002画
             J204701.Text = String.Format("{0:###,###,###,##0}", CDec(J204701.Text))
         End If
         J204801.Text = StrConv(J204801.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204801.Text) Then
+        If Not Decimal.TryParse(J204801.Text, Nothing) Then
             J204801.Text = 0
             If errflg = False Then
                 errflg = True
@@ -129,7 +129,7 @@ Partial Public Class J06002画
             J204801.Text = String.Format("{0:###,###,###,##0}", CDec(J204801.Text))
         End If
         J204202.Text = StrConv(J204202.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204202.Text) Then
+        If Not Decimal.TryParse(J204202.Text, Nothing) Then
             J204202.Text = 0
             If errflg = False Then
                 errflg = True
@@ -139,7 +139,7 @@ Partial Public Class J06002画
             J204202.Text = String.Format("{0:###,###,###,##0}", CDec(J204202.Text))
         End If
         J204702.Text = StrConv(J204702.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204702.Text) Then
+        If Not Decimal.TryParse(J204702.Text, Nothing) Then
             J204702.Text = 0
             If errflg = False Then
                 errflg = True
@@ -149,7 +149,7 @@ Partial Public Class J06002画
             J204702.Text = String.Format("{0:###,###,###,##0}", CDec(J204702.Text))
         End If
         J204802.Text = StrConv(J204802.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204802.Text) Then
+        If Not Decimal.TryParse(J204802.Text, Nothing) Then
             J204802.Text = 0
             If errflg = False Then
                 errflg = True
@@ -159,7 +159,7 @@ Partial Public Class J06002画
             J204802.Text = String.Format("{0:###,###,###,##0}", CDec(J204802.Text))
         End If
         J204203.Text = StrConv(J204203.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204203.Text) Then
+        If Not Decimal.TryParse(J204203.Text, Nothing) Then
             J204203.Text = 0
             If errflg = False Then
                 errflg = True
@@ -169,7 +169,7 @@ Partial Public Class J06002画
             J204203.Text = String.Format("{0:###,###,###,##0}", CDec(J204203.Text))
         End If
         J204703.Text = StrConv(J204703.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204703.Text) Then
+        If Not Decimal.TryParse(J204703.Text, Nothing) Then
             J204703.Text = 0
             If errflg = False Then
                 errflg = True
@@ -179,7 +179,7 @@ Partial Public Class J06002画
             J204703.Text = String.Format("{0:###,###,###,##0}", CDec(J204703.Text))
         End If
         J204803.Text = StrConv(J204803.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204803.Text) Then
+        If Not Decimal.TryParse(J204803.Text, Nothing) Then
             J204803.Text = 0
             If errflg = False Then
                 errflg = True
@@ -189,7 +189,7 @@ Partial Public Class J06002画
             J204803.Text = String.Format("{0:###,###,###,##0}", CDec(J204803.Text))
         End If
         J204204.Text = StrConv(J204204.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204204.Text) Then
+        If Not Decimal.TryParse(J204204.Text, Nothing) Then
             J204204.Text = 0
             If errflg = False Then
                 errflg = True
@@ -199,7 +199,7 @@ Partial Public Class J06002画
             J204204.Text = String.Format("{0:###,###,###,##0}", CDec(J204204.Text))
         End If
         J204704.Text = StrConv(J204704.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204704.Text) Then
+        If Not Decimal.TryParse(J204704.Text, Nothing) Then
             J204704.Text = 0
             If errflg = False Then
                 errflg = True
@@ -209,7 +209,7 @@ Partial Public Class J06002画
             J204704.Text = String.Format("{0:###,###,###,##0}", CDec(J204704.Text))
         End If
         J204804.Text = StrConv(J204804.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204804.Text) Then
+        If Not Decimal.TryParse(J204804.Text, Nothing) Then
             J204804.Text = 0
             If errflg = False Then
                 errflg = True
@@ -219,7 +219,7 @@ Partial Public Class J06002画
             J204804.Text = String.Format("{0:###,###,###,##0}", CDec(J204804.Text))
         End If
         J204205.Text = StrConv(J204205.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204205.Text) Then
+        If Not Decimal.TryParse(J204205.Text, Nothing) Then
             J204205.Text = 0
             If errflg = False Then
                 errflg = True
@@ -229,7 +229,7 @@ Partial Public Class J06002画
             J204205.Text = String.Format("{0:###,###,###,##0}", CDec(J204205.Text))
         End If
         J204705.Text = StrConv(J204705.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204705.Text) Then
+        If Not Decimal.TryParse(J204705.Text, Nothing) Then
             J204705.Text = 0
             If errflg = False Then
                 errflg = True
@@ -239,7 +239,7 @@ Partial Public Class J06002画
             J204705.Text = String.Format("{0:###,###,###,##0}", CDec(J204705.Text))
         End If
         J204805.Text = StrConv(J204805.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204805.Text) Then
+        If Not Decimal.TryParse(J204805.Text, Nothing) Then
             J204805.Text = 0
             If errflg = False Then
                 errflg = True
@@ -249,7 +249,7 @@ Partial Public Class J06002画
             J204805.Text = String.Format("{0:###,###,###,##0}", CDec(J204805.Text))
         End If
         J204206.Text = StrConv(J204206.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204206.Text) Then
+        If Not Decimal.TryParse(J204206.Text, Nothing) Then
             J204206.Text = 0
             If errflg = False Then
                 errflg = True
@@ -259,7 +259,7 @@ Partial Public Class J06002画
             J204206.Text = String.Format("{0:###,###,###,##0}", CDec(J204206.Text))
         End If
         J204706.Text = StrConv(J204706.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204706.Text) Then
+        If Not Decimal.TryParse(J204706.Text, Nothing) Then
             J204706.Text = 0
             If errflg = False Then
                 errflg = True
@@ -269,7 +269,7 @@ Partial Public Class J06002画
             J204706.Text = String.Format("{0:###,###,###,##0}", CDec(J204706.Text))
         End If
         J204806.Text = StrConv(J204806.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204806.Text) Then
+        If Not Decimal.TryParse(J204806.Text, Nothing) Then
             J204806.Text = 0
             If errflg = False Then
                 errflg = True
@@ -279,7 +279,7 @@ Partial Public Class J06002画
             J204806.Text = String.Format("{0:###,###,###,##0}", CDec(J204806.Text))
         End If
         J204207.Text = StrConv(J204207.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204207.Text) Then
+        If Not Decimal.TryParse(J204207.Text, Nothing) Then
             J204207.Text = 0
             If errflg = False Then
                 errflg = True
@@ -289,7 +289,7 @@ Partial Public Class J06002画
             J204207.Text = String.Format("{0:###,###,###,##0}", CDec(J204207.Text))
         End If
         J204707.Text = StrConv(J204707.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204707.Text) Then
+        If Not Decimal.TryParse(J204707.Text, Nothing) Then
             J204707.Text = 0
             If errflg = False Then
                 errflg = True
@@ -299,7 +299,7 @@ Partial Public Class J06002画
             J204707.Text = String.Format("{0:###,###,###,##0}", CDec(J204707.Text))
         End If
         J204807.Text = StrConv(J204807.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204807.Text) Then
+        If Not Decimal.TryParse(J204807.Text, Nothing) Then
             J204807.Text = 0
             If errflg = False Then
                 errflg = True
@@ -309,7 +309,7 @@ Partial Public Class J06002画
             J204807.Text = String.Format("{0:###,###,###,##0}", CDec(J204807.Text))
         End If
         J204208.Text = StrConv(J204208.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204208.Text) Then
+        If Not Decimal.TryParse(J204208.Text, Nothing) Then
             J204208.Text = 0
             If errflg = False Then
                 errflg = True
@@ -319,7 +319,7 @@ Partial Public Class J06002画
             J204208.Text = String.Format("{0:###,###,###,##0}", CDec(J204208.Text))
         End If
         J204708.Text = StrConv(J204708.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204708.Text) Then
+        If Not Decimal.TryParse(J204708.Text, Nothing) Then
             J204708.Text = 0
             If errflg = False Then
                 errflg = True
@@ -329,7 +329,7 @@ Partial Public Class J06002画
             J204708.Text = String.Format("{0:###,###,###,##0}", CDec(J204708.Text))
         End If
         J204808.Text = StrConv(J204808.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204808.Text) Then
+        If Not Decimal.TryParse(J204808.Text, Nothing) Then
             J204808.Text = 0
             If errflg = False Then
                 errflg = True
@@ -339,7 +339,7 @@ Partial Public Class J06002画
             J204808.Text = String.Format("{0:###,###,###,##0}", CDec(J204808.Text))
         End If
         J204209.Text = StrConv(J204209.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204209.Text) Then
+        If Not Decimal.TryParse(J204209.Text, Nothing) Then
             J204209.Text = 0
             If errflg = False Then
                 errflg = True
@@ -349,7 +349,7 @@ Partial Public Class J06002画
             J204209.Text = String.Format("{0:###,###,###,##0}", CDec(J204209.Text))
         End If
         J204709.Text = StrConv(J204709.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204709.Text) Then
+        If Not Decimal.TryParse(J204709.Text, Nothing) Then
             J204709.Text = 0
             If errflg = False Then
                 errflg = True
@@ -359,7 +359,7 @@ Partial Public Class J06002画
             J204709.Text = String.Format("{0:###,###,###,##0}", CDec(J204709.Text))
         End If
         J204809.Text = StrConv(J204809.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J204809.Text) Then
+        If Not Decimal.TryParse(J204809.Text, Nothing) Then
             J204809.Text = 0
             If errflg = False Then
                 errflg = True
@@ -371,7 +371,7 @@ Partial Public Class J06002画
         ' This group follows the J2042, J2047 and J2048 blocks. Its fields can only receive focus
         ' when every field checked above is valid.
         J2212.Text = StrConv(J2212.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J2212.Text) Then
+        If Not Decimal.TryParse(J2212.Text, Nothing) Then
             J2212.Text = 0
             If errflg = False Then
                 errflg = True
@@ -381,7 +381,7 @@ Partial Public Class J06002画
             J2212.Text = String.Format("{0:###,###,###,##0}", CDec(J2212.Text))
         End If
         J2217.Text = StrConv(J2217.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J2217.Text) Then
+        If Not Decimal.TryParse(J2217.Text, Nothing) Then
             J2217.Text = 0
             If errflg = False Then
                 errflg = True
@@ -391,7 +391,7 @@ Partial Public Class J06002画
             J2217.Text = String.Format("{0:###,###,###,##0}", CDec(J2217.Text))
         End If
         J2218.Text = StrConv(J2218.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J2218.Text) Then
+        If Not Decimal.TryParse(J2218.Text, Nothing) Then
             J2218.Text = 0
             If errflg = False Then
                 errflg = True
@@ -402,7 +402,7 @@ Partial Public Class J06002画
         End If
         ' The J3042, J3047 and J3048 blocks rank below all the J1, J2 and J204 fields for focus.
         J304201.Text = StrConv(J304201.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J304201.Text) Then
+        If Not Decimal.TryParse(J304201.Text, Nothing) Then
             J304201.Text = 0
             If errflg = False Then
                 errflg = True
@@ -412,7 +412,7 @@ Partial Public Class J06002画
             J304201.Text = String.Format("{0:###,###,###,##0}", CDec(J304201.Text))
         End If
         J304701.Text = StrConv(J304701.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J304701.Text) Then
+        If Not Decimal.TryParse(J304701.Text, Nothing) Then
             J304701.Text = 0
             If errflg = False Then
                 errflg = True
@@ -422,7 +422,7 @@ Partial Public Class J06002画
             J304701.Text = String.Format("{0:###,###,###,##0}", CDec(J304701.Text))
         End If
         J304801.Text = StrConv(J304801.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J304801.Text) Then
+        If Not Decimal.TryParse(J304801.Text, Nothing) Then
             J304801.Text = 0
             If errflg = False Then
                 errflg = True
@@ -432,7 +432,7 @@ Partial Public Class J06002画
             J304801.Text = String.Format("{0:###,###,###,##0}", CDec(J304801.Text))
         End If
         J304202.Text = StrConv(J304202.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J304202.Text) Then
+        If Not Decimal.TryParse(J304202.Text, Nothing) Then
             J304202.Text = 0
             If errflg = False Then
                 errflg = True
@@ -442,7 +442,7 @@ Partial Public Class J06002画
             J304202.Text = String.Format("{0:###,###,###,##0}", CDec(J304202.Text))
         End If
         J304702.Text = StrConv(J304702.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J304702.Text) Then
+        If Not Decimal.TryParse(J304702.Text, Nothing) Then
             J304702.Text = 0
             If errflg = False Then
                 errflg = True
@@ -452,7 +452,7 @@ Partial Public Class J06002画
             J304702.Text = String.Format("{0:###,###,###,##0}", CDec(J304702.Text))
         End If
         J304802.Text = StrConv(J304802.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J304802.Text) Then
+        If Not Decimal.TryParse(J304802.Text, Nothing) Then
             J304802.Text = 0
             If errflg = False Then
                 errflg = True
@@ -462,7 +462,7 @@ Partial Public Class J06002画
             J304802.Text = String.Format("{0:###,###,###,##0}", CDec(J304802.Text))
         End If
         J304203.Text = StrConv(J304203.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J304203.Text) Then
+        If Not Decimal.TryParse(J304203.Text, Nothing) Then
             J304203.Text = 0
             If errflg = False Then
                 errflg = True
@@ -472,7 +472,7 @@ Partial Public Class J06002画
             J304203.Text = String.Format("{0:###,###,###,##0}", CDec(J304203.Text))
         End If
         J304703.Text = StrConv(J304703.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J304703.Text) Then
+        If Not Decimal.TryParse(J304703.Text, Nothing) Then
             J304703.Text = 0
             If errflg = False Then
                 errflg = True
@@ -482,7 +482,7 @@ Partial Public Class J06002画
             J304703.Text = String.Format("{0:###,###,###,##0}", CDec(J304703.Text))
         End If
         J304803.Text = StrConv(J304803.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J304803.Text) Then
+        If Not Decimal.TryParse(J304803.Text, Nothing) Then
             J304803.Text = 0
             If errflg = False Then
                 errflg = True
@@ -492,7 +492,7 @@ Partial Public Class J06002画
             J304803.Text = String.Format("{0:###,###,###,##0}", CDec(J304803.Text))
         End If
         J304204.Text = StrConv(J304204.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J304204.Text) Then
+        If Not Decimal.TryParse(J304204.Text, Nothing) Then
             J304204.Text = 0
             If errflg = False Then
                 errflg = True
@@ -502,7 +502,7 @@ Partial Public Class J06002画
             J304204.Text = String.Format("{0:###,###,###,##0}", CDec(J304204.Text))
         End If
         J304704.Text = StrConv(J304704.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J304704.Text) Then
+        If Not Decimal.TryParse(J304704.Text, Nothing) Then
             J304704.Text = 0
             If errflg = False Then
                 errflg = True
@@ -512,7 +512,7 @@ Partial Public Class J06002画
             J304704.Text = String.Format("{0:###,###,###,##0}", CDec(J304704.Text))
         End If
         J304804.Text = StrConv(J304804.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J304804.Text) Then
+        If Not Decimal.TryParse(J304804.Text, Nothing) Then
             J304804.Text = 0
             If errflg = False Then
                 errflg = True
@@ -522,7 +522,7 @@ Partial Public Class J06002画
             J304804.Text = String.Format("{0:###,###,###,##0}", CDec(J304804.Text))
         End If
         J304205.Text = StrConv(J304205.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J304205.Text) Then
+        If Not Decimal.TryParse(J304205.Text, Nothing) Then
             J304205.Text = 0
             If errflg = False Then
                 errflg = True
@@ -532,7 +532,7 @@ Partial Public Class J06002画
             J304205.Text = String.Format("{0:###,###,###,##0}", CDec(J304205.Text))
         End If
         J304705.Text = StrConv(J304705.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J304705.Text) Then
+        If Not Decimal.TryParse(J304705.Text, Nothing) Then
             J304705.Text = 0
             If errflg = False Then
                 errflg = True
@@ -542,7 +542,7 @@ Partial Public Class J06002画
             J304705.Text = String.Format("{0:###,###,###,##0}", CDec(J304705.Text))
         End If
         J304805.Text = StrConv(J304805.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J304805.Text) Then
+        If Not Decimal.TryParse(J304805.Text, Nothing) Then
             J304805.Text = 0
             If errflg = False Then
                 errflg = True
@@ -552,7 +552,7 @@ Partial Public Class J06002画
             J304805.Text = String.Format("{0:###,###,###,##0}", CDec(J304805.Text))
         End If
         J304206.Text = StrConv(J304206.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J304206.Text) Then
+        If Not Decimal.TryParse(J304206.Text, Nothing) Then
             J304206.Text = 0
             If errflg = False Then
                 errflg = True
@@ -562,7 +562,7 @@ Partial Public Class J06002画
             J304206.Text = String.Format("{0:###,###,###,##0}", CDec(J304206.Text))
         End If
         J304706.Text = StrConv(J304706.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J304706.Text) Then
+        If Not Decimal.TryParse(J304706.Text, Nothing) Then
             J304706.Text = 0
             If errflg = False Then
                 errflg = True
@@ -572,7 +572,7 @@ Partial Public Class J06002画
             J304706.Text = String.Format("{0:###,###,###,##0}", CDec(J304706.Text))
         End If
         J304806.Text = StrConv(J304806.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J304806.Text) Then
+        If Not Decimal.TryParse(J304806.Text, Nothing) Then
             J304806.Text = 0
             If errflg = False Then
                 errflg = True
@@ -582,7 +582,7 @@ Partial Public Class J06002画
             J304806.Text = String.Format("{0:###,###,###,##0}", CDec(J304806.Text))
         End If
         J304207.Text = StrConv(J304207.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J304207.Text) Then
+        If Not Decimal.TryParse(J304207.Text, Nothing) Then
             J304207.Text = 0
             If errflg = False Then
                 errflg = True
@@ -592,7 +592,7 @@ Partial Public Class J06002画
             J304207.Text = String.Format("{0:###,###,###,##0}", CDec(J304207.Text))
         End If
         J304707.Text = StrConv(J304707.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J304707.Text) Then
+        If Not Decimal.TryParse(J304707.Text, Nothing) Then
             J304707.Text = 0
             If errflg = False Then
                 errflg = True
@@ -602,7 +602,7 @@ Partial Public Class J06002画
             J304707.Text = String.Format("{0:###,###,###,##0}", CDec(J304707.Text))
         End If
         J304807.Text = StrConv(J304807.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J304807.Text) Then
+        If Not Decimal.TryParse(J304807.Text, Nothing) Then
             J304807.Text = 0
             If errflg = False Then
                 errflg = True
@@ -612,7 +612,7 @@ Partial Public Class J06002画
             J304807.Text = String.Format("{0:###,###,###,##0}", CDec(J304807.Text))
         End If
         J304208.Text = StrConv(J304208.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J304208.Text) Then
+        If Not Decimal.TryParse(J304208.Text, Nothing) Then
             J304208.Text = 0
             If errflg = False Then
                 errflg = True
@@ -622,7 +622,7 @@ Partial Public Class J06002画
             J304208.Text = String.Format("{0:###,###,###,##0}", CDec(J304208.Text))
         End If
         J304708.Text = StrConv(J304708.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J304708.Text) Then
+        If Not Decimal.TryParse(J304708.Text, Nothing) Then
             J304708.Text = 0
             If errflg = False Then
                 errflg = True
@@ -632,7 +632,7 @@ Partial Public Class J06002画
             J304708.Text = String.Format("{0:###,###,###,##0}", CDec(J304708.Text))
         End If
         J304808.Text = StrConv(J304808.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J304808.Text) Then
+        If Not Decimal.TryParse(J304808.Text, Nothing) Then
             J304808.Text = 0
             If errflg = False Then
                 errflg = True
@@ -642,7 +642,7 @@ Partial Public Class J06002画
             J304808.Text = String.Format("{0:###,###,###,##0}", CDec(J304808.Text))
         End If
         J304209.Text = StrConv(J304209.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J304209.Text) Then
+        If Not Decimal.TryParse(J304209.Text, Nothing) Then
             J304209.Text = 0
             If errflg = False Then
                 errflg = True
@@ -652,7 +652,7 @@ Partial Public Class J06002画
             J304209.Text = String.Format("{0:###,###,###,##0}", CDec(J304209.Text))
         End If
         J304709.Text = StrConv(J304709.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J304709.Text) Then
+        If Not Decimal.TryParse(J304709.Text, Nothing) Then
             J304709.Text = 0
             If errflg = False Then
                 errflg = True
@@ -662,7 +662,7 @@ Partial Public Class J06002画
             J304709.Text = String.Format("{0:###,###,###,##0}", CDec(J304709.Text))
         End If
         J304809.Text = StrConv(J304809.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J304809.Text) Then
+        If Not Decimal.TryParse(J304809.Text, Nothing) Then
             J304809.Text = 0
             If errflg = False Then
                 errflg = True
@@ -673,7 +673,7 @@ Partial Public Class J06002画
         End If
         ' These fields are checked after all the J304 blocks.
         J3212.Text = StrConv(J3212.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J3212.Text) Then
+        If Not Decimal.TryParse(J3212.Text, Nothing) Then
             J3212.Text = 0
             If errflg = False Then
                 errflg = True
@@ -683,7 +683,7 @@ Partial Public Class J06002画
             J3212.Text = String.Format("{0:###,###,###,##0}", CDec(J3212.Text))
         End If
         J3217.Text = StrConv(J3217.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J3217.Text) Then
+        If Not Decimal.TryParse(J3217.Text, Nothing) Then
             J3217.Text = 0
             If errflg = False Then
                 errflg = True
@@ -693,7 +693,7 @@ Partial Public Class J06002画
             J3217.Text = String.Format("{0:###,###,###,##0}", CDec(J3217.Text))
         End If
         J3218.Text = StrConv(J3218.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J3218.Text) Then
+        If Not Decimal.TryParse(J3218.Text, Nothing) Then
             J3218.Text = 0
             If errflg = False Then
                 errflg = True
@@ -703,7 +703,7 @@ Partial Public Class J06002画
             J3218.Text = String.Format("{0:###,###,###,##0}", CDec(J3218.Text))
         End If
         J4212.Text = StrConv(J4212.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4212.Text) Then
+        If Not Decimal.TryParse(J4212.Text, Nothing) Then
             J4212.Text = 0
             If errflg = False Then
                 errflg = True
@@ -713,7 +713,7 @@ Partial Public Class J06002画
             J4212.Text = String.Format("{0:###,###,###,##0}", CDec(J4212.Text))
         End If
         J4217.Text = StrConv(J4217.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4217.Text) Then
+        If Not Decimal.TryParse(J4217.Text, Nothing) Then
             J4217.Text = 0
             If errflg = False Then
                 errflg = True
@@ -723,7 +723,7 @@ Partial Public Class J06002画
             J4217.Text = String.Format("{0:###,###,###,##0}", CDec(J4217.Text))
         End If
         J4218.Text = StrConv(J4218.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4218.Text) Then
+        If Not Decimal.TryParse(J4218.Text, Nothing) Then
             J4218.Text = 0
             If errflg = False Then
                 errflg = True
@@ -735,7 +735,7 @@ Partial Public Class J06002画
         ' J2191 and J3191 are checked last, after the J4 fields. Either of them receives focus
         ' only when every field above is valid, whatever their names suggest about grouping.
         J2191.Text = StrConv(J2191.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J2191.Text) Then
+        If Not Decimal.TryParse(J2191.Text, Nothing) Then
             J2191.Text = 0
             If errflg = False Then
                 errflg = True
@@ -745,7 +745,7 @@ Partial Public Class J06002画
             J2191.Text = String.Format("{0:###,###,###,##0}", CDec(J2191.Text))
         End If
         J3191.Text = StrConv(J3191.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J3191.Text) Then
+        If Not Decimal.TryParse(J3191.Text, Nothing) Then
             J3191.Text = 0
             If errflg = False Then
                 errflg = True

@@ -22,9 +22,9 @@ Partial Public Class J06003画
 
         '=== 1 ===
         J1191.Text = StrConv(J1191.Text, VbStrConv.Narrow)
-        ' IsNumeric also accepts text with thousands separators, so a value already formatted by
+        ' Decimal.TryParse also accepts text with thousands separators, so a value already formatted by
         ' an earlier check passes again; empty text fails and becomes 0.
-        If Not IsNumeric(J1191.Text) Then
+        If Not Decimal.TryParse(J1191.Text, Nothing) Then
             ' The integer 0 is converted to the text "0", so the field shows 0 after a failed
             ' check.
             J1191.Text = 0
@@ -41,7 +41,7 @@ Partial Public Class J06003画
 
         '=== 3 ===
         J2191.Text = StrConv(J2191.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J2191.Text) Then
+        If Not Decimal.TryParse(J2191.Text, Nothing) Then
             J2191.Text = 0
             If Not check Then
                 check = True
@@ -53,7 +53,7 @@ Partial Public Class J06003画
 
         '=== 2 ===
         J3191.Text = StrConv(J3191.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J3191.Text) Then
+        If Not Decimal.TryParse(J3191.Text, Nothing) Then
             J3191.Text = 0
             If Not check Then
                 check = True
@@ -65,7 +65,7 @@ Partial Public Class J06003画
 
         '=== 5 ===
         J4191.Text = StrConv(J4191.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4191.Text) Then
+        If Not Decimal.TryParse(J4191.Text, Nothing) Then
             J4191.Text = 0
             If Not check Then
                 check = True

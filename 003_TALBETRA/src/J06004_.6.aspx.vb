@@ -19,7 +19,7 @@ Partial Public Class J06004画
 
         'データチェック
         J2191.Text = StrConv(J2191.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J2191.Text) Then
+        If Not Decimal.TryParse(J2191.Text, Nothing) Then
             J2191.Text = 0
             ' Every bad field is zeroed, but only the first one found receives focus.
             If Not First Then
@@ -33,7 +33,7 @@ Partial Public Class J06004画
             J2191.Text = String.Format("{0:###,###,###,##0}", CDec(J2191.Text))
         End If
         J3191.Text = StrConv(J3191.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J3191.Text) Then
+        If Not Decimal.TryParse(J3191.Text, Nothing) Then
             J3191.Text = 0
             If Not First Then
                 '印が無いとき

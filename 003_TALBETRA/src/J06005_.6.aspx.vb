@@ -22,8 +22,8 @@ Partial Public Class J06005画
             '入力項目値チェック (J1191)
             J1191.Text = StrConv(J1191.Text, VbStrConv.Narrow)                      '半角
             ' Every field is narrowed and checked even after an error, so all invalid fields are
-            ' zeroed in one pass. Full-width digits are narrowed first so IsNumeric accepts them.
-            If Not IsNumeric(J1191.Text) Then
+            ' zeroed in one pass. Full-width digits are narrowed first so Decimal.TryParse accepts them.
+            If Not Decimal.TryParse(J1191.Text, Nothing) Then
                 ' An empty or non-numeric value is replaced with "0" but still counts as an error.
                 ' The save stops and the user sees the zero.
                 J1191.Text = 0  '値が無いときはゼロ補完
@@ -37,7 +37,7 @@ Partial Public Class J06005画
 
             '入力項目値チェック (J2191)
             J2191.Text = StrConv(J2191.Text, VbStrConv.Narrow)                      '半角
-            If Not IsNumeric(J2191.Text) Then
+            If Not Decimal.TryParse(J2191.Text, Nothing) Then
                 J2191.Text = 0  '値が無いときはゼロ補完
                 If Not blnErr Then FocusTargetControl = J2191 : blnErr = True
             Else
@@ -46,7 +46,7 @@ Partial Public Class J06005画
 
             '入力項目値チェック (J3191)
             J3191.Text = StrConv(J3191.Text, VbStrConv.Narrow)                      '半角
-            If Not IsNumeric(J3191.Text) Then
+            If Not Decimal.TryParse(J3191.Text, Nothing) Then
                 J3191.Text = 0  '値が無いときはゼロ補完
                 If Not blnErr Then FocusTargetControl = J3191 : blnErr = True
             Else
@@ -55,7 +55,7 @@ Partial Public Class J06005画
 
             '入力項目値チェック (J4191)
             J4191.Text = StrConv(J4191.Text, VbStrConv.Narrow)                      '半角
-            If Not IsNumeric(J4191.Text) Then
+            If Not Decimal.TryParse(J4191.Text, Nothing) Then
                 J4191.Text = 0  '値が無いときはゼロ補完
                 If Not blnErr Then FocusTargetControl = J4191 : blnErr = True
             Else

@@ -16,9 +16,9 @@ Partial Public Class J06006画
         ' 欄外
 #Region "［１］施設・事業所数"
         ' Narrow turns full-width digits and commas into half-width ones, so "１２３" passes
-        ' IsNumeric. The same four steps repeat for J2191, J3191 and J4191.
+        ' Decimal.TryParse. The same four steps repeat for J2191, J3191 and J4191.
         J1191.Text = StrConv(J1191.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J1191.Text) Then
+        If Not Decimal.TryParse(J1191.Text, Nothing) Then
             ' Unreadable input is shown as "0" before the message appears, so submitting again
             ' unchanged will pass with zero.
             J1191.Text = 0
@@ -26,26 +26,26 @@ Partial Public Class J06006画
             If errFlag = False Then errFlag = True : errObj = J1191
         Else
             ' Adds thousands separators and no decimals, e.g. 1234567 becomes "1,234,567" and 0
-            ' stays "0". IsNumeric accepts the comma form, so a value that was already formatted
+            ' stays "0". Decimal.TryParse accepts the comma form, so a value that was already formatted
             ' passes again on the next submit.
             J1191.Text = String.Format("{0:###,###,###,##0}", CDec(J1191.Text))
         End If
         J2191.Text = StrConv(J2191.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J2191.Text) Then
+        If Not Decimal.TryParse(J2191.Text, Nothing) Then
             J2191.Text = 0
             If errFlag = False Then errFlag = True : errObj = J2191
         Else
             J2191.Text = String.Format("{0:###,###,###,##0}", CDec(J2191.Text))
         End If
         J3191.Text = StrConv(J3191.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J3191.Text) Then
+        If Not Decimal.TryParse(J3191.Text, Nothing) Then
             J3191.Text = 0
             If errFlag = False Then errFlag = True : errObj = J3191
         Else
             J3191.Text = String.Format("{0:###,###,###,##0}", CDec(J3191.Text))
         End If
         J4191.Text = StrConv(J4191.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4191.Text) Then
+        If Not Decimal.TryParse(J4191.Text, Nothing) Then
             J4191.Text = 0
             If errFlag = False Then errFlag = True : errObj = J4191
         Else

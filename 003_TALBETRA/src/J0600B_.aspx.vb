@@ -499,7 +499,7 @@ Public Class J0600B画
         Dim focusTextBox As TextBox = Nothing
         ' Full-width digits are converted to half-width before the numeric test.
         J5222.Text = StrConv(J5222.Text, vbNarrow)
-        If Not IsNumeric(J5222.Text) Then
+        If Not Decimal.TryParse(J5222.Text, Nothing) Then
             ' Empty or non-numeric text is replaced with 0 and counted as an error.
             J5222.Text = 0
             If Not bErr Then
@@ -513,7 +513,7 @@ Public Class J0600B画
         End If
 
         J5223.Text = StrConv(J5223.Text, vbNarrow)
-        If Not IsNumeric(J5223.Text) Then
+        If Not Decimal.TryParse(J5223.Text, Nothing) Then
             J5223.Text = 0
             If Not bErr Then
                 bErr = True
@@ -524,7 +524,7 @@ Public Class J0600B画
         End If
 
         J5241.Text = StrConv(J5241.Text, vbNarrow)
-        If Not IsNumeric(J5241.Text) Then
+        If Not Decimal.TryParse(J5241.Text, Nothing) Then
             J5241.Text = 0
             If Not bErr Then
                 bErr = True
@@ -535,7 +535,7 @@ Public Class J0600B画
         End If
 
         J5252.Text = StrConv(J5252.Text, vbNarrow)
-        If Not IsNumeric(J5252.Text) Then
+        If Not Decimal.TryParse(J5252.Text, Nothing) Then
             J5252.Text = 0
             If Not bErr Then
                 bErr = True
@@ -546,7 +546,7 @@ Public Class J0600B画
         End If
 
         J5211.Text = StrConv(J5211.Text, vbNarrow)
-        If Not IsNumeric(J5211.Text) Then
+        If Not Decimal.TryParse(J5211.Text, Nothing) Then
             J5211.Text = 0
             If Not bErr Then
                 bErr = True
@@ -557,7 +557,7 @@ Public Class J0600B画
         End If
 
         J5212.Text = StrConv(J5212.Text, vbNarrow)
-        If Not IsNumeric(J5212.Text) Then
+        If Not Decimal.TryParse(J5212.Text, Nothing) Then
             J5212.Text = 0
             If Not bErr Then
                 bErr = True
@@ -568,7 +568,7 @@ Public Class J0600B画
         End If
 
         J5301.Text = StrConv(J5301.Text, vbNarrow)
-        If Not IsNumeric(J5301.Text) Then
+        If Not Decimal.TryParse(J5301.Text, Nothing) Then
             J5301.Text = 0
             If Not bErr Then
                 bErr = True
@@ -579,7 +579,7 @@ Public Class J0600B画
         End If
 
         J5302.Text = StrConv(J5302.Text, vbNarrow)
-        If Not IsNumeric(J5302.Text) Then
+        If Not Decimal.TryParse(J5302.Text, Nothing) Then
             J5302.Text = 0
             If Not bErr Then
                 bErr = True
@@ -590,7 +590,7 @@ Public Class J0600B画
         End If
 
         J5311.Text = StrConv(J5311.Text, vbNarrow)
-        If Not IsNumeric(J5311.Text) Then
+        If Not Decimal.TryParse(J5311.Text, Nothing) Then
             J5311.Text = 0
             If Not bErr Then
                 bErr = True
@@ -601,7 +601,7 @@ Public Class J0600B画
         End If
 
         J5312.Text = StrConv(J5312.Text, vbNarrow)
-        If Not IsNumeric(J5312.Text) Then
+        If Not Decimal.TryParse(J5312.Text, Nothing) Then
             J5312.Text = 0
             If Not bErr Then
                 bErr = True

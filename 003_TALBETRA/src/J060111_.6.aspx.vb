@@ -12,7 +12,7 @@ Partial Public Class J060111画
 
 
         J1191.Text = StrConv(J1191.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J1191.Text) Then
+        If Not Decimal.TryParse(J1191.Text, Nothing) Then
             J1191.Text = 0
             If sErr = False Then
                 sErr = True
@@ -23,7 +23,7 @@ Partial Public Class J060111画
         End If
 
         J2191.Text = StrConv(J2191.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J2191.Text) Then
+        If Not Decimal.TryParse(J2191.Text, Nothing) Then
             J2191.Text = 0
             If sErr = False Then
                 sErr = True
@@ -34,7 +34,7 @@ Partial Public Class J060111画
         End If
 
         J3191.Text = StrConv(J3191.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J3191.Text) Then
+        If Not Decimal.TryParse(J3191.Text, Nothing) Then
             J3191.Text = 0
             If sErr = False Then
                 sErr = True
@@ -45,7 +45,7 @@ Partial Public Class J060111画
         End If
 
         J4191.Text = StrConv(J4191.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4191.Text) Then
+        If Not Decimal.TryParse(J4191.Text, Nothing) Then
             J4191.Text = 0
             If sErr = False Then
                 sErr = True
@@ -55,7 +55,7 @@ Partial Public Class J060111画
             J4191.Text = String.Format("{0:###,###,###,##0}", CDec(J4191.Text))
         End If
         J1491.Text = StrConv(J1491.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J1491.Text) Then
+        If Not Decimal.TryParse(J1491.Text, Nothing) Then
             J1491.Text = 0
             If sErr = False Then
                 sErr = True
@@ -66,7 +66,7 @@ Partial Public Class J060111画
         End If
 
         J2491.Text = StrConv(J2491.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J2491.Text) Then
+        If Not Decimal.TryParse(J2491.Text, Nothing) Then
             J2491.Text = 0
             If sErr = False Then
                 sErr = True
@@ -77,7 +77,7 @@ Partial Public Class J060111画
         End If
 
         J3491.Text = StrConv(J3491.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J3491.Text) Then
+        If Not Decimal.TryParse(J3491.Text, Nothing) Then
             J3491.Text = 0
             If sErr = False Then
                 sErr = True
@@ -88,7 +88,7 @@ Partial Public Class J060111画
         End If
 
         J4491.Text = StrConv(J4491.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4491.Text) Then
+        If Not Decimal.TryParse(J4491.Text, Nothing) Then
             J4491.Text = 0
             If sErr = False Then
                 sErr = True
@@ -98,7 +98,7 @@ Partial Public Class J060111画
             J4491.Text = String.Format("{0:###,###,###,##0}", CDec(J4491.Text))
         End If
         J1791.Text = StrConv(J1791.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J1791.Text) Then
+        If Not Decimal.TryParse(J1791.Text, Nothing) Then
             J1791.Text = 0
             If sErr = False Then
                 sErr = True
@@ -109,7 +109,7 @@ Partial Public Class J060111画
         End If
 
         J2791.Text = StrConv(J2791.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J2791.Text) Then
+        If Not Decimal.TryParse(J2791.Text, Nothing) Then
             J2791.Text = 0
             If sErr = False Then
                 sErr = True
@@ -120,7 +120,7 @@ Partial Public Class J060111画
         End If
 
         J3791.Text = StrConv(J3791.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J3791.Text) Then
+        If Not Decimal.TryParse(J3791.Text, Nothing) Then
             J3791.Text = 0
             If sErr = False Then
                 sErr = True
@@ -131,7 +131,7 @@ Partial Public Class J060111画
         End If
 
         J4791.Text = StrConv(J4791.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4791.Text) Then
+        If Not Decimal.TryParse(J4791.Text, Nothing) Then
             J4791.Text = 0
             If sErr = False Then
                 sErr = True

@@ -15,7 +15,7 @@ Partial Public Class J060112画
 
             '数値チェック
             J1191.Text = StrConv(J1191.Text, VbStrConv.Narrow, 0)
-            If Not IsNumeric(J1191.Text) Then
+            If Not Decimal.TryParse(J1191.Text, Nothing) Then
                 J1191.Text = "0"
                 If headerF = False Then
                     headerF = True
@@ -25,7 +25,7 @@ Partial Public Class J060112画
                 J1191.Text = String.Format("{0:###,###,###,##0}", CDec(J1191.Text))
             End If
             J2191.Text = StrConv(J2191.Text, VbStrConv.Narrow, 0)
-            If Not IsNumeric(J2191.Text) Then
+            If Not Decimal.TryParse(J2191.Text, Nothing) Then
                 J2191.Text = "0"
                 If headerF = False Then
                     headerF = True
@@ -35,7 +35,7 @@ Partial Public Class J060112画
                 J2191.Text = String.Format("{0:###,###,###,##0}", CDec(J2191.Text))
             End If
             J3191.Text = StrConv(J3191.Text, VbStrConv.Narrow, 0)
-            If Not IsNumeric(J3191.Text) Then
+            If Not Decimal.TryParse(J3191.Text, Nothing) Then
                 J3191.Text = "0"
                 If headerF = False Then
                     headerF = True
@@ -45,7 +45,7 @@ Partial Public Class J060112画
                 J3191.Text = String.Format("{0:###,###,###,##0}", CDec(J3191.Text))
             End If
             J4191.Text = StrConv(J4191.Text, VbStrConv.Narrow, 0)
-            If Not IsNumeric(J4191.Text) Then
+            If Not Decimal.TryParse(J4191.Text, Nothing) Then
                 J4191.Text = "0"
                 If headerF = False Then
                     headerF = True
@@ -55,7 +55,7 @@ Partial Public Class J060112画
                 J4191.Text = String.Format("{0:###,###,###,##0}", CDec(J4191.Text))
             End If
             J1491.Text = StrConv(J1491.Text, VbStrConv.Narrow, 0)
-            If Not IsNumeric(J1491.Text) Then
+            If Not Decimal.TryParse(J1491.Text, Nothing) Then
                 J1491.Text = "0"
                 If headerF = False Then
                     headerF = True
@@ -65,7 +65,7 @@ Partial Public Class J060112画
                 J1491.Text = String.Format("{0:###,###,###,##0}", CDec(J1491.Text))
             End If
             J2491.Text = StrConv(J2491.Text, VbStrConv.Narrow, 0)
-            If Not IsNumeric(J2491.Text) Then
+            If Not Decimal.TryParse(J2491.Text, Nothing) Then
                 J2491.Text = "0"
                 If headerF = False Then
                     headerF = True
@@ -75,7 +75,7 @@ Partial Public Class J060112画
                 J2491.Text = String.Format("{0:###,###,###,##0}", CDec(J2491.Text))
             End If
             J3491.Text = StrConv(J3491.Text, VbStrConv.Narrow, 0)
-            If Not IsNumeric(J3491.Text) Then
+            If Not Decimal.TryParse(J3491.Text, Nothing) Then
                 J3491.Text = "0"
                 If headerF = False Then
                     headerF = True
@@ -85,7 +85,7 @@ Partial Public Class J060112画
                 J3491.Text = String.Format("{0:###,###,###,##0}", CDec(J3491.Text))
             End If
             J4491.Text = StrConv(J4491.Text, VbStrConv.Narrow, 0)
-            If Not IsNumeric(J4491.Text) Then
+            If Not Decimal.TryParse(J4491.Text, Nothing) Then
                 J4491.Text = "0"
                 If headerF = False Then
                     headerF = True

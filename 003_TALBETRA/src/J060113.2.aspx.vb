@@ -9,7 +9,7 @@ Partial Public Class J060113画
         Dim cntFocus As TextBox = Nothing
 
         J1191.Text = StrConv(J1191.Text, VbStrConv.Narrow)
-        If IsNumeric(J1191.Text) = False Then
+        If Decimal.TryParse(J1191.Text, Nothing) = False Then
             J1191.Text = 0
             If iFg = False Then
                 iFg = True
@@ -19,7 +19,7 @@ Partial Public Class J060113画
             J1191.Text = String.Format("{0:###,###,###,##0}", CDec(J1191.Text))
         End If
         J2191.Text = StrConv(J2191.Text, VbStrConv.Narrow)
-        If IsNumeric(J2191.Text) = False Then
+        If Decimal.TryParse(J2191.Text, Nothing) = False Then
             J2191.Text = 0
             If iFg = False Then
                 iFg = True
@@ -29,7 +29,7 @@ Partial Public Class J060113画
             J2191.Text = String.Format("{0:###,###,###,##0}", CDec(J2191.Text))
         End If
         J3191.Text = StrConv(J3191.Text, VbStrConv.Narrow)
-        If IsNumeric(J3191.Text) = False Then
+        If Decimal.TryParse(J3191.Text, Nothing) = False Then
             J3191.Text = 0
             If iFg = False Then
                 iFg = True
@@ -39,7 +39,7 @@ Partial Public Class J060113画
             J3191.Text = String.Format("{0:###,###,###,##0}", CDec(J3191.Text))
         End If
         J4191.Text = StrConv(J4191.Text, VbStrConv.Narrow)
-        If IsNumeric(J4191.Text) = False Then
+        If Decimal.TryParse(J4191.Text, Nothing) = False Then
             J4191.Text = 0
             If iFg = False Then
                 iFg = True
@@ -49,7 +49,7 @@ Partial Public Class J060113画
             J4191.Text = String.Format("{0:###,###,###,##0}", CDec(J4191.Text))
         End If
         J1491.Text = StrConv(J1491.Text, VbStrConv.Narrow)
-        If IsNumeric(J1491.Text) = False Then
+        If Decimal.TryParse(J1491.Text, Nothing) = False Then
             J1491.Text = 0
             If iFg = False Then
                 iFg = True
@@ -59,7 +59,7 @@ Partial Public Class J060113画
             J1491.Text = String.Format("{0:###,###,###,##0}", CDec(J1491.Text))
         End If
         J2491.Text = StrConv(J2491.Text, VbStrConv.Narrow)
-        If IsNumeric(J2491.Text) = False Then
+        If Decimal.TryParse(J2491.Text, Nothing) = False Then
             J2491.Text = 0
             If iFg = False Then
                 iFg = True
@@ -69,7 +69,7 @@ Partial Public Class J060113画
             J2491.Text = String.Format("{0:###,###,###,##0}", CDec(J2491.Text))
         End If
         J3491.Text = StrConv(J3491.Text, VbStrConv.Narrow)
-        If IsNumeric(J3491.Text) = False Then
+        If Decimal.TryParse(J3491.Text, Nothing) = False Then
             J3491.Text = 0
             If iFg = False Then
                 iFg = True
@@ -79,7 +79,7 @@ Partial Public Class J060113画
             J3491.Text = String.Format("{0:###,###,###,##0}", CDec(J3491.Text))
         End If
         J4491.Text = StrConv(J4491.Text, VbStrConv.Narrow)
-        If IsNumeric(J4491.Text) = False Then
+        If Decimal.TryParse(J4491.Text, Nothing) = False Then
             J4491.Text = 0
             If iFg = False Then
                 iFg = True

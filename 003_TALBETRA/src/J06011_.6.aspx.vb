@@ -21,7 +21,7 @@ Partial Public Class J06011画
         J1191.Text = StrConv(J1191.Text, VbStrConv.Narrow)
 
         ' 入力項目チェック
-        If IsNumeric(J1191.Text) = False Then
+        If Decimal.TryParse(J1191.Text, Nothing) = False Then
             ' 不正入力
             J1191.Text = 0
             ' Only the first invalid field is remembered for focus. Later invalid fields are still
@@ -44,7 +44,7 @@ Partial Public Class J06011画
         J2191.Text = StrConv(J2191.Text, VbStrConv.Narrow)
 
         ' 入力項目チェック
-        If IsNumeric(J2191.Text) = False Then
+        If Decimal.TryParse(J2191.Text, Nothing) = False Then
             ' 不正入力
             J2191.Text = 0
             If vErrFlg = False Then
@@ -64,7 +64,7 @@ Partial Public Class J06011画
         J3191.Text = StrConv(J3191.Text, VbStrConv.Narrow)
 
         ' 入力項目チェック
-        If IsNumeric(J3191.Text) = False Then
+        If Decimal.TryParse(J3191.Text, Nothing) = False Then
             ' 不正入力
             J3191.Text = 0
             If vErrFlg = False Then
@@ -82,7 +82,7 @@ Partial Public Class J06011画
         J4191.Text = StrConv(J4191.Text, VbStrConv.Narrow)
 
         ' 入力項目チェック
-        If IsNumeric(J4191.Text) = False Then
+        If Decimal.TryParse(J4191.Text, Nothing) = False Then
             ' 不正入力
             J4191.Text = 0
             If vErrFlg = False Then

@@ -15,10 +15,10 @@ Partial Public Class J060121画
         Dim ErrFLG As Boolean = False
         Dim ErrOBJ As TextBox = Nothing
 
-        ' Narrowing turns full-width digits into ASCII, e.g. "１２３４" becomes "1234", so IsNumeric
+        ' Narrowing turns full-width digits into ASCII, e.g. "１２３４" becomes "1234", so Decimal.TryParse
         ' and Decimal.Parse accept them.
         J2191.Text = StrConv(J2191.Text, VbStrConv.Narrow)
-        If IsNumeric(J2191.Text) = False Then
+        If Decimal.TryParse(J2191.Text, Nothing) = False Then
             ' Invalid text is replaced by 0, so the box holds a parseable value afterwards, but
             ' the function still returns False.
             J2191.Text = 0
@@ -36,7 +36,7 @@ Partial Public Class J060121画
         End If
 
         J3191.Text = StrConv(J3191.Text, VbStrConv.Narrow)
-        If IsNumeric(J3191.Text) = False Then
+        If Decimal.TryParse(J3191.Text, Nothing) = False Then
             J3191.Text = 0
             If ErrFLG = False Then
                 ErrFLG = True
@@ -47,7 +47,7 @@ Partial Public Class J060121画
         End If
 
         J2491.Text = StrConv(J2491.Text, VbStrConv.Narrow)
-        If IsNumeric(J2491.Text) = False Then
+        If Decimal.TryParse(J2491.Text, Nothing) = False Then
             J2491.Text = 0
             If ErrFLG = False Then
                 ErrFLG = True
@@ -58,7 +58,7 @@ Partial Public Class J060121画
         End If
 
         J3491.Text = StrConv(J3491.Text, VbStrConv.Narrow)
-        If IsNumeric(J3491.Text) = False Then
+        If Decimal.TryParse(J3491.Text, Nothing) = False Then
             J3491.Text = 0
             If ErrFLG = False Then
                 ErrFLG = True
@@ -69,7 +69,7 @@ Partial Public Class J060121画
         End If
 
         J2791.Text = StrConv(J2791.Text, VbStrConv.Narrow)
-        If IsNumeric(J2791.Text) = False Then
+        If Decimal.TryParse(J2791.Text, Nothing) = False Then
             J2791.Text = 0
             If ErrFLG = False Then
                 ErrFLG = True
@@ -80,7 +80,7 @@ Partial Public Class J060121画
         End If
 
         J3791.Text = StrConv(J3791.Text, VbStrConv.Narrow)
-        If IsNumeric(J3791.Text) = False Then
+        If Decimal.TryParse(J3791.Text, Nothing) = False Then
             J3791.Text = 0
             If ErrFLG = False Then
                 ErrFLG = True

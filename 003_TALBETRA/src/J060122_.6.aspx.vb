@@ -15,8 +15,8 @@ Partial Public Class J060122画
         '実績数を３桁セパレート 2012.04.06↓
         J2191.Text = StrConv(J2191.Text, vbNarrow)
         ' StrConv with vbNarrow turns full-width digits into half-width ones first, so "１２３"
-        ' passes IsNumeric and is saved as 123.
-        If Not IsNumeric(J2191.Text) Then
+        ' passes Decimal.TryParse and is saved as 123.
+        If Not Decimal.TryParse(J2191.Text, Nothing) Then
             ' A field that is not a number is reset to "0" so it still parses later. The error
             ' flag stops the save this time.
             J2191.Text = 0
@@ -34,7 +34,7 @@ Partial Public Class J060122画
         End If
 
         J3191.Text = StrConv(J3191.Text, vbNarrow)
-        If Not IsNumeric(J3191.Text) Then
+        If Not Decimal.TryParse(J3191.Text, Nothing) Then
             J3191.Text = 0
             '入力不正の場合
             If erflg = False Then
@@ -45,7 +45,7 @@ Partial Public Class J060122画
         End If
 
         J2491.Text = StrConv(J2491.Text, vbNarrow)
-        If Not IsNumeric(J2491.Text) Then
+        If Not Decimal.TryParse(J2491.Text, Nothing) Then
             J2491.Text = 0
             '入力不正の場合
             If erflg = False Then
@@ -56,7 +56,7 @@ Partial Public Class J060122画
         End If
 
         J3491.Text = StrConv(J3491.Text, vbNarrow)
-        If Not IsNumeric(J3491.Text) Then
+        If Not Decimal.TryParse(J3491.Text, Nothing) Then
             J3491.Text = 0
             '入力不正の場合
             If erflg = False Then

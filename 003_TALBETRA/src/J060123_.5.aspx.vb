@@ -10,10 +10,10 @@ Partial Public Class J060123画
         Dim errFlg As Boolean = False
         Dim errText As System.Web.UI.WebControls.TextBox = Nothing
 
-        ' Full-width digits are narrowed first so that IsNumeric accepts them, e.g. "１２３" becomes
+        ' Full-width digits are narrowed first so that Decimal.TryParse accepts them, e.g. "１２３" becomes
         ' "123".
         J2191.Text = StrConv(J2191.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J2191.Text) Then
+        If Not Decimal.TryParse(J2191.Text, Nothing) Then
             J2191.Text = CStr(0)
             If Not errFlg Then
                 errFlg = True
@@ -26,7 +26,7 @@ Partial Public Class J060123画
         End If
 
         J3191.Text = StrConv(J3191.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J3191.Text) Then
+        If Not Decimal.TryParse(J3191.Text, Nothing) Then
             J3191.Text = CStr(0)
             If Not errFlg Then
                 errFlg = True
@@ -37,7 +37,7 @@ Partial Public Class J060123画
         End If
 
         J2491.Text = StrConv(J2491.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J2491.Text) Then
+        If Not Decimal.TryParse(J2491.Text, Nothing) Then
             J2491.Text = CStr(0)
             If Not errFlg Then
                 errFlg = True
@@ -48,7 +48,7 @@ Partial Public Class J060123画
         End If
 
         J3491.Text = StrConv(J3491.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J3491.Text) Then
+        If Not Decimal.TryParse(J3491.Text, Nothing) Then
             J3491.Text = CStr(0)
             If Not errFlg Then
                 errFlg = True

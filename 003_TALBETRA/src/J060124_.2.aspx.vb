@@ -629,11 +629,11 @@ Partial Public Class J060124画
         Dim focusCtrl As TextBox = Nothing
 
         ' Narrow conversion turns full-width digits into half-width ones, so "１２３" passes
-        ' IsNumeric.
+        ' Decimal.TryParse.
         J2191.Text = StrConv(J2191.Text, VbStrConv.Narrow, 0)
         ' Only J2191 and J3191 are checked, because every other box is set ReadOnly on first load.
         ' An invalid entry is reset to 0.
-        If Not IsNumeric(J2191.Text) Then
+        If Not Decimal.TryParse(J2191.Text, Nothing) Then
             J2191.Text = 0
             ' Focus goes to the first box that failed; later failures keep that choice.
             If Not bError Then
@@ -647,7 +647,7 @@ Partial Public Class J060124画
         End If
 
         J3191.Text = StrConv(J3191.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J3191.Text) Then
+        If Not Decimal.TryParse(J3191.Text, Nothing) Then
             J3191.Text = 0
             If Not bError Then
                 bError = True

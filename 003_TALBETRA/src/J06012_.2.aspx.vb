@@ -652,7 +652,7 @@ Public Class J06012画
         Dim errSet As TextBox = Nothing
 
         J2191.Text = StrConv(J2191.Text, vbNarrow)      '全角数字を半角数字に変換
-        If Not IsNumeric(J2191.Text) Then
+        If Not Decimal.TryParse(J2191.Text, Nothing) Then
             J2191.Text = 0
             If errFlg = False Then
                 errFlg = True
@@ -662,7 +662,7 @@ Public Class J06012画
             J2191.Text = String.Format("{0:###,###,###,##0}", CDec(J2191.Text))
         End If
         J3191.Text = StrConv(J3191.Text, vbNarrow)      '全角数字を半角数字に変換
-        If Not IsNumeric(J3191.Text) Then
+        If Not Decimal.TryParse(J3191.Text, Nothing) Then
             J3191.Text = 0
             If errFlg = False Then
                 errFlg = True

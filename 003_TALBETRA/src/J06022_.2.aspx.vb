@@ -660,7 +660,7 @@ Public Class J06022画
 
         '数値変換
         J2191.Text = StrConv(J2191.Text, VbStrConv.Narrow)    '全角⇒半角変換
-        If Not IsNumeric(J2191.Text) Then
+        If Not Decimal.TryParse(J2191.Text, Nothing) Then
             J2191.Text = 0  '未入力は０セット
             If blnErrFlg = False Then blnErrFlg = True : objFocus = J2191
         Else
@@ -668,7 +668,7 @@ Public Class J06022画
         End If
         '数値変換
         J3191.Text = StrConv(J3191.Text, VbStrConv.Narrow)    '全角⇒半角変換
-        If Not IsNumeric(J3191.Text) Then
+        If Not Decimal.TryParse(J3191.Text, Nothing) Then
             J3191.Text = 0  '未入力は０セット
             If blnErrFlg = False Then blnErrFlg = True : objFocus = J3191
         Else

@@ -15,10 +15,10 @@ Partial Public Class J06031Z画
         Dim エラーFLG As Boolean = False
         Dim focusobj As TextBox = Nothing
 
-        ' Full-width digits and commas are narrowed to half-width first, so IsNumeric accepts
+        ' Full-width digits and commas are narrowed to half-width first, so Decimal.TryParse accepts
         ' them.
         J204201.Text = StrConv(J204201.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J204201.Text) = False Then
+        If Decimal.TryParse(J204201.Text, Nothing) = False Then
             ' A non-numeric entry is replaced with 0 so the later Decimal.Parse of this field
             ' cannot fail on it.
             J204201.Text = 0
@@ -33,7 +33,7 @@ Partial Public Class J06031Z画
         End If
 
         J204701.Text = StrConv(J204701.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J204701.Text) = False Then
+        If Decimal.TryParse(J204701.Text, Nothing) = False Then
             J204701.Text = 0
             If Not エラーFLG Then
                 エラーFLG = True
@@ -44,7 +44,7 @@ Partial Public Class J06031Z画
         End If
 
         J204801.Text = StrConv(J204801.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J204801.Text) = False Then
+        If Decimal.TryParse(J204801.Text, Nothing) = False Then
             J204801.Text = 0
             If Not エラーFLG Then
                 エラーFLG = True
@@ -54,7 +54,7 @@ Partial Public Class J06031Z画
             J204801.Text = String.Format("{0:###,###,###,##0}", CDec(J204801.Text))
         End If
         J204202.Text = StrConv(J204202.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J204202.Text) = False Then
+        If Decimal.TryParse(J204202.Text, Nothing) = False Then
             J204202.Text = 0
             If Not エラーFLG Then
                 エラーFLG = True
@@ -65,7 +65,7 @@ Partial Public Class J06031Z画
         End If
 
         J204702.Text = StrConv(J204702.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J204702.Text) = False Then
+        If Decimal.TryParse(J204702.Text, Nothing) = False Then
             J204702.Text = 0
             If Not エラーFLG Then
                 エラーFLG = True
@@ -76,7 +76,7 @@ Partial Public Class J06031Z画
         End If
 
         J204802.Text = StrConv(J204802.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J204802.Text) = False Then
+        If Decimal.TryParse(J204802.Text, Nothing) = False Then
             J204802.Text = 0
             If Not エラーFLG Then
                 エラーFLG = True
@@ -87,7 +87,7 @@ Partial Public Class J06031Z画
         End If
 
         J204203.Text = StrConv(J204203.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J204203.Text) = False Then
+        If Decimal.TryParse(J204203.Text, Nothing) = False Then
             J204203.Text = 0
             If Not エラーFLG Then
                 エラーFLG = True
@@ -98,7 +98,7 @@ Partial Public Class J06031Z画
         End If
 
         J204703.Text = StrConv(J204703.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J204703.Text) = False Then
+        If Decimal.TryParse(J204703.Text, Nothing) = False Then
             J204703.Text = 0
             If Not エラーFLG Then
                 エラーFLG = True
@@ -109,7 +109,7 @@ Partial Public Class J06031Z画
         End If
 
         J204803.Text = StrConv(J204803.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J204803.Text) = False Then
+        If Decimal.TryParse(J204803.Text, Nothing) = False Then
             J204803.Text = 0
             If Not エラーFLG Then
                 エラーFLG = True
@@ -120,7 +120,7 @@ Partial Public Class J06031Z画
         End If
 
         J204204.Text = StrConv(J204204.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J204204.Text) = False Then
+        If Decimal.TryParse(J204204.Text, Nothing) = False Then
             J204204.Text = 0
             If Not エラーFLG Then
                 エラーFLG = True
@@ -131,7 +131,7 @@ Partial Public Class J06031Z画
         End If
 
         J204704.Text = StrConv(J204704.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J204704.Text) = False Then
+        If Decimal.TryParse(J204704.Text, Nothing) = False Then
             J204704.Text = 0
             If Not エラーFLG Then
                 エラーFLG = True
@@ -142,7 +142,7 @@ Partial Public Class J06031Z画
         End If
 
         J204804.Text = StrConv(J204804.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J204804.Text) = False Then
+        If Decimal.TryParse(J204804.Text, Nothing) = False Then
             J204804.Text = 0
             If Not エラーFLG Then
                 エラーFLG = True
@@ -153,7 +153,7 @@ Partial Public Class J06031Z画
         End If
 
         J204205.Text = StrConv(J204205.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J204205.Text) = False Then
+        If Decimal.TryParse(J204205.Text, Nothing) = False Then
             J204205.Text = 0
             If Not エラーFLG Then
                 エラーFLG = True
@@ -164,7 +164,7 @@ Partial Public Class J06031Z画
         End If
 
         J204705.Text = StrConv(J204705.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J204705.Text) = False Then
+        If Decimal.TryParse(J204705.Text, Nothing) = False Then
             J204705.Text = 0
             If Not エラーFLG Then
                 エラーFLG = True
@@ -175,7 +175,7 @@ Partial Public Class J06031Z画
         End If
 
         J204805.Text = StrConv(J204805.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J204805.Text) = False Then
+        If Decimal.TryParse(J204805.Text, Nothing) = False Then
             J204805.Text = 0
             If Not エラーFLG Then
                 エラーFLG = True
@@ -186,7 +186,7 @@ Partial Public Class J06031Z画
         End If
 
         J204206.Text = StrConv(J204206.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J204206.Text) = False Then
+        If Decimal.TryParse(J204206.Text, Nothing) = False Then
             J204206.Text = 0
             If Not エラーFLG Then
                 エラーFLG = True
@@ -197,7 +197,7 @@ Partial Public Class J06031Z画
         End If
 
         J204706.Text = StrConv(J204706.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J204706.Text) = False Then
+        If Decimal.TryParse(J204706.Text, Nothing) = False Then
             J204706.Text = 0
             If Not エラーFLG Then
                 エラーFLG = True
@@ -208,7 +208,7 @@ Partial Public Class J06031Z画
         End If
 
         J204806.Text = StrConv(J204806.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J204806.Text) = False Then
+        If Decimal.TryParse(J204806.Text, Nothing) = False Then
             J204806.Text = 0
             If Not エラーFLG Then
                 エラーFLG = True
@@ -219,7 +219,7 @@ Partial Public Class J06031Z画
         End If
 
         J204207.Text = StrConv(J204207.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J204207.Text) = False Then
+        If Decimal.TryParse(J204207.Text, Nothing) = False Then
             J204207.Text = 0
             If Not エラーFLG Then
                 エラーFLG = True
@@ -230,7 +230,7 @@ Partial Public Class J06031Z画
         End If
 
         J204707.Text = StrConv(J204707.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J204707.Text) = False Then
+        If Decimal.TryParse(J204707.Text, Nothing) = False Then
             J204707.Text = 0
             If Not エラーFLG Then
                 エラーFLG = True
@@ -241,7 +241,7 @@ Partial Public Class J06031Z画
         End If
 
         J204807.Text = StrConv(J204807.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J204807.Text) = False Then
+        If Decimal.TryParse(J204807.Text, Nothing) = False Then
             J204807.Text = 0
             If Not エラーFLG Then
                 エラーFLG = True
@@ -252,7 +252,7 @@ Partial Public Class J06031Z画
         End If
 
         J204208.Text = StrConv(J204208.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J204208.Text) = False Then
+        If Decimal.TryParse(J204208.Text, Nothing) = False Then
             J204208.Text = 0
             If Not エラーFLG Then
                 エラーFLG = True
@@ -263,7 +263,7 @@ Partial Public Class J06031Z画
         End If
 
         J204708.Text = StrConv(J204708.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J204708.Text) = False Then
+        If Decimal.TryParse(J204708.Text, Nothing) = False Then
             J204708.Text = 0
             If Not エラーFLG Then
                 エラーFLG = True
@@ -274,7 +274,7 @@ Partial Public Class J06031Z画
         End If
 
         J204808.Text = StrConv(J204808.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J204808.Text) = False Then
+        If Decimal.TryParse(J204808.Text, Nothing) = False Then
             J204808.Text = 0
             If Not エラーFLG Then
                 エラーFLG = True
@@ -285,7 +285,7 @@ Partial Public Class J06031Z画
         End If
 
         J204209.Text = StrConv(J204209.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J204209.Text) = False Then
+        If Decimal.TryParse(J204209.Text, Nothing) = False Then
             J204209.Text = 0
             If Not エラーFLG Then
                 エラーFLG = True
@@ -296,7 +296,7 @@ Partial Public Class J06031Z画
         End If
 
         J204709.Text = StrConv(J204709.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J204709.Text) = False Then
+        If Decimal.TryParse(J204709.Text, Nothing) = False Then
             J204709.Text = 0
             If Not エラーFLG Then
                 エラーFLG = True
@@ -307,7 +307,7 @@ Partial Public Class J06031Z画
         End If
 
         J204809.Text = StrConv(J204809.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J204809.Text) = False Then
+        If Decimal.TryParse(J204809.Text, Nothing) = False Then
             J204809.Text = 0
             If Not エラーFLG Then
                 エラーFLG = True

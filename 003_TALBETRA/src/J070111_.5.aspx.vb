@@ -16,9 +16,9 @@ Partial Public Class J070111画
         '全角入力の場合半角にする 0.補助金の前年度事業別負担金収入額（Ｄの（１４）＋（２３）＋（２４）＋（８１）＋（８２））to　20100203
         J0011.Text = StrConv(J0011.Text, VbStrConv.Narrow)
         ' StrConv Narrow above turns full-width digits into ASCII ones before this test, so
-        ' IsNumeric and Decimal.Parse see half-width text. An empty or blank field is not numeric,
+        ' Decimal.TryParse and Decimal.Parse see half-width text. An empty or blank field is not numeric,
         ' so it is reset and counted as an error like any other bad entry.
-        If Not IsNumeric(J0011.Text) Then
+        If Not Decimal.TryParse(J0011.Text, Nothing) Then
             ' The integer 0 becomes the text "0", the same text the format below gives for zero.
             ' After the reset, resubmitting without change passes this field.
             J0011.Text = 0
@@ -43,7 +43,7 @@ Partial Public Class J070111画
         J0012.Text = StrConv(J0012.Text, VbStrConv.Narrow)
         ' Each block from here on repeats the same convert, test, and reset-or-format steps. A new
         ' amount field needs its own block, placed where its focus priority should be.
-        If Not IsNumeric(J0012.Text) Then
+        If Not Decimal.TryParse(J0012.Text, Nothing) Then
             J0012.Text = 0
             If ErrFLAG = False Then
                 ErrFLAG = True
@@ -55,7 +55,7 @@ Partial Public Class J070111画
 
         '全角入力の場合半角にする 3.過年度修正額　to　20100203
         J0014.Text = StrConv(J0014.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0014.Text) Then
+        If Not Decimal.TryParse(J0014.Text, Nothing) Then
             J0014.Text = 0
             If ErrFLAG = False Then
                 ErrFLAG = True
@@ -67,7 +67,7 @@ Partial Public Class J070111画
 
         '全角入力の場合半角にする 4.（（１）から（３）の額が千円に満たない場合に、全国的な基準に合理的に接続する額）　to　20100203
         J0015.Text = StrConv(J0015.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0015.Text) Then
+        If Not Decimal.TryParse(J0015.Text, Nothing) Then
             J0015.Text = 0
             If ErrFLAG = False Then
                 ErrFLAG = True
@@ -81,7 +81,7 @@ Partial Public Class J070111画
         J0016.Text = StrConv(J0016.Text, VbStrConv.Narrow)
         ' This difference may be negative, as the form's note says it is minus when there is an
         ' increase. A leading minus sign passes the numeric test and is kept by the format.
-        If Not IsNumeric(J0016.Text) Then
+        If Not Decimal.TryParse(J0016.Text, Nothing) Then
             J0016.Text = 0
             If ErrFLAG = False Then
                 ErrFLAG = True
@@ -93,7 +93,7 @@ Partial Public Class J070111画
 
         '全角入力の場合半角にする 6.減額(法第７条の４第３項)　to　20100203
         J0017.Text = StrConv(J0017.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0017.Text) Then
+        If Not Decimal.TryParse(J0017.Text, Nothing) Then
             J0017.Text = 0
             If ErrFLAG = False Then
                 ErrFLAG = True
@@ -105,7 +105,7 @@ Partial Public Class J070111画
 
         '全角入力の場合半角にする 保育所等（計）1.補助金の前年度事業別負担金収入額（Ｄの（１４）＋（２３）＋（２４）＋（８１）＋（８２））to　20100203
         J0031.Text = StrConv(J0031.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0031.Text) Then
+        If Not Decimal.TryParse(J0031.Text, Nothing) Then
             J0031.Text = 0
             If ErrFLAG = False Then
                 ErrFLAG = True
@@ -117,7 +117,7 @@ Partial Public Class J070111画
 
         '全角入力の場合半角にする 保育所等（計）2.補助金の当年度事業別負担金収入額（Ｄの（１４）＋（２３）＋（２４）＋（８１）＋（８２））to　20100203
         J0032.Text = StrConv(J0032.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0032.Text) Then
+        If Not Decimal.TryParse(J0032.Text, Nothing) Then
             J0032.Text = 0
             If ErrFLAG = False Then
                 ErrFLAG = True
@@ -129,7 +129,7 @@ Partial Public Class J070111画
 
         '全角入力の場合半角にする 保育所等（計）4.（（１）から（３）の額が千円に満たない場合に、全国的な基準に合理的に接続する額）　to　20100203
         J0034.Text = StrConv(J0034.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0034.Text) Then
+        If Not Decimal.TryParse(J0034.Text, Nothing) Then
             J0034.Text = 0
             If ErrFLAG = False Then
                 ErrFLAG = True
@@ -141,7 +141,7 @@ Partial Public Class J070111画
 
         '全角入力の場合半角にする 保育所等（計）5.差引額（（１）＋（２）＋（３）－（４））※増加の場合マイナス　to　20100203
         J0035.Text = StrConv(J0035.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0035.Text) Then
+        If Not Decimal.TryParse(J0035.Text, Nothing) Then
             J0035.Text = 0
             If ErrFLAG = False Then
                 ErrFLAG = True
@@ -153,7 +153,7 @@ Partial Public Class J070111画
 
         '全角入力の場合半角にする 保育所等（計）6.減額(法第７条の４第３項)　to　20100203
         J0036.Text = StrConv(J0036.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0036.Text) Then
+        If Not Decimal.TryParse(J0036.Text, Nothing) Then
             J0036.Text = 0
             If ErrFLAG = False Then
                 ErrFLAG = True
@@ -165,7 +165,7 @@ Partial Public Class J070111画
 
         '全角入力の場合半角にする 保育所等（計）8.収入増加額の分配額(法第７条の４第２項)　to　20100203
         J0037.Text = StrConv(J0037.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0037.Text) Then
+        If Not Decimal.TryParse(J0037.Text, Nothing) Then
             J0037.Text = 0
             If ErrFLAG = False Then
                 ErrFLAG = True
@@ -177,7 +177,7 @@ Partial Public Class J070111画
 
         '全角入力の場合半角にする 保育所等（公立）1.補助金の前年度事業別負担金収入額（Ｄの（１４）＋（２３）＋（２４）＋（８１）＋（８２））to　20100203
         J0051.Text = StrConv(J0051.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0051.Text) Then
+        If Not Decimal.TryParse(J0051.Text, Nothing) Then
             J0051.Text = 0
             If ErrFLAG = False Then
                 ErrFLAG = True
@@ -189,7 +189,7 @@ Partial Public Class J070111画
 
         '全角入力の場合半角にする 保育所等（公立）2.補助金の当年度事業別負担金収入額（Ｄの（１４）＋（２３）＋（２４）＋（８１）＋（８２））to　20100203
         J0052.Text = StrConv(J0052.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0052.Text) Then
+        If Not Decimal.TryParse(J0052.Text, Nothing) Then
             J0052.Text = 0
             If ErrFLAG = False Then
                 ErrFLAG = True
@@ -201,7 +201,7 @@ Partial Public Class J070111画
 
         '全角入力の場合半角にする 保育所等（公立）4.（（１）から（３）の額が千円に満たない場合に、全国的な基準に合理的に接続する額）　to　20100203
         J0054.Text = StrConv(J0054.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0054.Text) Then
+        If Not Decimal.TryParse(J0054.Text, Nothing) Then
             J0054.Text = 0
             If ErrFLAG = False Then
                 ErrFLAG = True
@@ -213,7 +213,7 @@ Partial Public Class J070111画
 
         '全角入力の場合半角にする 保育所等（公立）5.差引額（（１）＋（２）＋（３）－（４））※増加の場合マイナス　to　20100203
         J0055.Text = StrConv(J0055.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0055.Text) Then
+        If Not Decimal.TryParse(J0055.Text, Nothing) Then
             J0055.Text = 0
             If ErrFLAG = False Then
                 ErrFLAG = True
@@ -225,7 +225,7 @@ Partial Public Class J070111画
 
         '全角入力の場合半角にする 保育所等（公立）6.減額(法第７条の４第３項)　to　20100203
         J0056.Text = StrConv(J0056.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0056.Text) Then
+        If Not Decimal.TryParse(J0056.Text, Nothing) Then
             J0056.Text = 0
             If ErrFLAG = False Then
                 ErrFLAG = True
@@ -237,7 +237,7 @@ Partial Public Class J070111画
 
         '全角入力の場合半角にする 保育所等（公立）8.収入増加額の分配額(法第７条の４第２項)　to　20100203
         J0057.Text = StrConv(J0057.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0057.Text) Then
+        If Not Decimal.TryParse(J0057.Text, Nothing) Then
             J0057.Text = 0
             If ErrFLAG = False Then
                 ErrFLAG = True
@@ -249,7 +249,7 @@ Partial Public Class J070111画
 
         '全角入力の場合半角にする 保育所等（私立）1.補助金の前年度事業別負担金収入額（Ｄの（１４）＋（２３）＋（２４）＋（８１）＋（８２））to　20100203
         J0071.Text = StrConv(J0071.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0071.Text) Then
+        If Not Decimal.TryParse(J0071.Text, Nothing) Then
             J0071.Text = 0
             If ErrFLAG = False Then
                 ErrFLAG = True
@@ -261,7 +261,7 @@ Partial Public Class J070111画
 
         '全角入力の場合半角にする 保育所等（私立）2.補助金の当年度事業別負担金収入額（Ｄの（１４）＋（２３）＋（２４）＋（８１）＋（８２））to　20100203
         J0072.Text = StrConv(J0072.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0072.Text) Then
+        If Not Decimal.TryParse(J0072.Text, Nothing) Then
             J0072.Text = 0
             If ErrFLAG = False Then
                 ErrFLAG = True
@@ -273,7 +273,7 @@ Partial Public Class J070111画
 
         '全角入力の場合半角にする 保育所等（私立）4.（（１）から（３）の額が千円に満たない場合に、全国的な基準に合理的に接続する額）　to　20100203
         J0075.Text = StrConv(J0075.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0075.Text) Then
+        If Not Decimal.TryParse(J0075.Text, Nothing) Then
             J0075.Text = 0
             If ErrFLAG = False Then
                 ErrFLAG = True
@@ -285,7 +285,7 @@ Partial Public Class J070111画
 
         '全角入力の場合半角にする 保育所等（私立）5.差引額（（１）＋（２）＋（３）－（４））※増加の場合マイナス　to　20100203
         J0076.Text = StrConv(J0076.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0076.Text) Then
+        If Not Decimal.TryParse(J0076.Text, Nothing) Then
             J0076.Text = 0
             If ErrFLAG = False Then
                 ErrFLAG = True
@@ -297,7 +297,7 @@ Partial Public Class J070111画
 
         '全角入力の場合半角にする 認定こども園等（計）1.補助金の前年度事業別負担金収入額（Ｄの（１４）＋（２３）＋（２４）＋（８１）＋（８２））to　20100203
         J0091.Text = StrConv(J0091.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0091.Text) Then
+        If Not Decimal.TryParse(J0091.Text, Nothing) Then
             J0091.Text = 0
             If ErrFLAG = False Then
                 ErrFLAG = True
@@ -309,7 +309,7 @@ Partial Public Class J070111画
 
         '全角入力の場合半角にする 認定こども園等（計）2.補助金の当年度事業別負担金収入額（Ｄの（１４）＋（２３）＋（２４）＋（８１）＋（８２））to　20100203
         J0092.Text = StrConv(J0092.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0092.Text) Then
+        If Not Decimal.TryParse(J0092.Text, Nothing) Then
             J0092.Text = 0
             If ErrFLAG = False Then
                 ErrFLAG = True
@@ -321,7 +321,7 @@ Partial Public Class J070111画
 
         '全角入力の場合半角にする 認定こども園等（計）4.（（１）から（３）の額が千円に満たない場合に、全国的な基準に合理的に接続する額）　to　20100203
         J0095.Text = StrConv(J0095.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0095.Text) Then
+        If Not Decimal.TryParse(J0095.Text, Nothing) Then
             J0095.Text = 0
             If ErrFLAG = False Then
                 ErrFLAG = True
@@ -333,7 +333,7 @@ Partial Public Class J070111画
 
         '全角入力の場合半角にする 認定こども園等（計）5.差引額（（１）＋（２）＋（３）－（４））※増加の場合マイナス　to　20100203
         J0096.Text = StrConv(J0096.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0096.Text) Then
+        If Not Decimal.TryParse(J0096.Text, Nothing) Then
             J0096.Text = 0
             If ErrFLAG = False Then
                 ErrFLAG = True
@@ -345,7 +345,7 @@ Partial Public Class J070111画
 
         '全角入力の場合半角にする 認定こども園等（公立）1.補助金の前年度事業別負担金収入額（Ｄの（１４）＋（２３）＋（２４）＋（８１）＋（８２））to　20100203
         J0111.Text = StrConv(J0111.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0111.Text) Then
+        If Not Decimal.TryParse(J0111.Text, Nothing) Then
             J0111.Text = 0
             If ErrFLAG = False Then
                 ErrFLAG = True
@@ -357,7 +357,7 @@ Partial Public Class J070111画
 
         '全角入力の場合半角にする 認定こども園等（公立）2.補助金の当年度事業別負担金収入額（Ｄの（１４）＋（２３）＋（２４）＋（８１）＋（８２））to　20100203
         J0112.Text = StrConv(J0112.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0112.Text) Then
+        If Not Decimal.TryParse(J0112.Text, Nothing) Then
             J0112.Text = 0
             If ErrFLAG = False Then
                 ErrFLAG = True
@@ -369,7 +369,7 @@ Partial Public Class J070111画
 
         '全角入力の場合半角にする 認定こども園等（公立）4.（（１）から（３）の額が千円に満たない場合に、全国的な基準に合理的に接続する額）　to　20100203
         J0115.Text = StrConv(J0115.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0115.Text) Then
+        If Not Decimal.TryParse(J0115.Text, Nothing) Then
             J0115.Text = 0
             If ErrFLAG = False Then
                 ErrFLAG = True
@@ -381,7 +381,7 @@ Partial Public Class J070111画
 
         '全角入力の場合半角にする 認定こども園等（公立）5.差引額（（１）＋（２）＋（３）－（４））※増加の場合マイナス　to　20100203
         J0116.Text = StrConv(J0116.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0116.Text) Then
+        If Not Decimal.TryParse(J0116.Text, Nothing) Then
             J0116.Text = 0
             If ErrFLAG = False Then
                 ErrFLAG = True
@@ -393,7 +393,7 @@ Partial Public Class J070111画
 
         '全角入力の場合半角にする 認定こども園等（私立）1.補助金の前年度事業別負担金収入額（Ｄの（１４）＋（２３）＋（２４）＋（８１）＋（８２））to　20100203
         J0131.Text = StrConv(J0131.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0131.Text) Then
+        If Not Decimal.TryParse(J0131.Text, Nothing) Then
             J0131.Text = 0
             If ErrFLAG = False Then
                 ErrFLAG = True
@@ -405,7 +405,7 @@ Partial Public Class J070111画
 
         '全角入力の場合半角にする 認定こども園等（私立）2.補助金の当年度事業別負担金収入額（Ｄの（１４）＋（２３）＋（２４）＋（８１）＋（８２））to　20100203
         J0132.Text = StrConv(J0132.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0132.Text) Then
+        If Not Decimal.TryParse(J0132.Text, Nothing) Then
             J0132.Text = 0
             If ErrFLAG = False Then
                 ErrFLAG = True
@@ -417,7 +417,7 @@ Partial Public Class J070111画
 
         '全角入力の場合半角にする 認定こども園等（私立）3.過年度修正額　to　20100203
         J0134.Text = StrConv(J0134.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0134.Text) Then
+        If Not Decimal.TryParse(J0134.Text, Nothing) Then
             J0134.Text = 0
             If ErrFLAG = False Then
                 ErrFLAG = True
@@ -429,7 +429,7 @@ Partial Public Class J070111画
 
         '全角入力の場合半角にする 認定こども園等（私立）4.（（１）から（３）の額が千円に満たない場合に、全国的な基準に合理的に接続する額）　to　20100203
         J0135.Text = StrConv(J0135.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0135.Text) Then
+        If Not Decimal.TryParse(J0135.Text, Nothing) Then
             J0135.Text = 0
             If ErrFLAG = False Then
                 ErrFLAG = True
@@ -441,7 +441,7 @@ Partial Public Class J070111画
 
         '全角入力の場合半角にする 認定こども園等（私立）5.差引額（（１）＋（２）＋（３）－（４））※増加の場合マイナス　to　20100203
         J0136.Text = StrConv(J0136.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0136.Text) Then
+        If Not Decimal.TryParse(J0136.Text, Nothing) Then
             J0136.Text = 0
             If ErrFLAG = False Then
                 ErrFLAG = True
@@ -453,7 +453,7 @@ Partial Public Class J070111画
 
         '全角入力の場合半角にする 認定こども園等（私立）6.減額(法第７条の４第３項)　to　20100203
         J0137.Text = StrConv(J0137.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0137.Text) Then
+        If Not Decimal.TryParse(J0137.Text, Nothing) Then
             J0137.Text = 0
             If ErrFLAG = False Then
                 ErrFLAG = True
@@ -465,7 +465,7 @@ Partial Public Class J070111画
 
         '全角入力の場合半角にする 認定こども園等（私立）8.収入増加額の分配額(法第７条の４第２項)　to　20100203
         J0141.Text = StrConv(J0141.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0141.Text) Then
+        If Not Decimal.TryParse(J0141.Text, Nothing) Then
             J0141.Text = 0
             If ErrFLAG = False Then
                 ErrFLAG = True
@@ -477,7 +477,7 @@ Partial Public Class J070111画
 
         '全角入力の場合半角にする 　（うち、保育所型認定こども園）1.補助金の前年度事業別負担金収入額（Ｄの（１４）＋（２３）＋（２４）＋（８１）＋（８２））to　20100203
         J0142.Text = StrConv(J0142.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0142.Text) Then
+        If Not Decimal.TryParse(J0142.Text, Nothing) Then
             J0142.Text = 0
             If ErrFLAG = False Then
                 ErrFLAG = True
@@ -489,7 +489,7 @@ Partial Public Class J070111画
 
         '全角入力の場合半角にする 　（うち、保育所型認定こども園）2.補助金の当年度事業別負担金収入額（Ｄの（１４）＋（２３）＋（２４）＋（８１）＋（８２））to　20100203
         J0144.Text = StrConv(J0144.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0144.Text) Then
+        If Not Decimal.TryParse(J0144.Text, Nothing) Then
             J0144.Text = 0
             If ErrFLAG = False Then
                 ErrFLAG = True
@@ -501,7 +501,7 @@ Partial Public Class J070111画
 
         '全角入力の場合半角にする 　（うち、保育所型認定こども園）4.（（１）から（３）の額が千円に満たない場合に、全国的な基準に合理的に接続する額）　to　20100203
         J0145.Text = StrConv(J0145.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0145.Text) Then
+        If Not Decimal.TryParse(J0145.Text, Nothing) Then
             J0145.Text = 0
             If ErrFLAG = False Then
                 ErrFLAG = True
@@ -513,7 +513,7 @@ Partial Public Class J070111画
 
         '全角入力の場合半角にする 　（うち、保育所型認定こども園）5.差引額（（１）＋（２）＋（３）－（４））※増加の場合マイナス　to　20100203
         J0146.Text = StrConv(J0146.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0146.Text) Then
+        If Not Decimal.TryParse(J0146.Text, Nothing) Then
             J0146.Text = 0
             If ErrFLAG = False Then
                 ErrFLAG = True
@@ -525,7 +525,7 @@ Partial Public Class J070111画
 
         '全角入力の場合半角にする 　（うち、保育所型認定こども園）6.減額(法第７条の４第３項)　to　20100203
         J0147.Text = StrConv(J0147.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0147.Text) Then
+        If Not Decimal.TryParse(J0147.Text, Nothing) Then
             J0147.Text = 0
             If ErrFLAG = False Then
                 ErrFLAG = True
@@ -537,7 +537,7 @@ Partial Public Class J070111画
 
         '全角入力の場合半角にする 小規模住居型児童養育事業（計）1.補助金の前年度事業別負担金収入額（Ｄの（１４）＋（２３）＋（２４）＋（８１）＋（８２））to　20100203
         J0161.Text = StrConv(J0161.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0161.Text) Then
+        If Not Decimal.TryParse(J0161.Text, Nothing) Then
             J0161.Text = 0
             If ErrFLAG = False Then
                 ErrFLAG = True
@@ -549,7 +549,7 @@ Partial Public Class J070111画
 
         '全角入力の場合半角にする 小規模住居型児童養育事業（計）2.補助金の当年度事業別負担金収入額（Ｄの（１４）＋（２３）＋（２４）＋（８１）＋（８２））to　20100203
         J0162.Text = StrConv(J0162.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0162.Text) Then
+        If Not Decimal.TryParse(J0162.Text, Nothing) Then
             J0162.Text = 0
             If ErrFLAG = False Then
                 ErrFLAG = True
@@ -561,7 +561,7 @@ Partial Public Class J070111画
 
         '全角入力の場合半角にする 小規模住居型児童養育事業（計）4.（（１）から（３）の額が千円に満たない場合に、全国的な基準に合理的に接続する額）　to　20100203
         J0165.Text = StrConv(J0165.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0165.Text) Then
+        If Not Decimal.TryParse(J0165.Text, Nothing) Then
             J0165.Text = 0
             If ErrFLAG = False Then
                 ErrFLAG = True
@@ -573,7 +573,7 @@ Partial Public Class J070111画
 
         '全角入力の場合半角にする 小規模住居型児童養育事業（計）5.差引額（（１）＋（２）＋（３）－（４））※増加の場合マイナス　to　20100203
         J0166.Text = StrConv(J0166.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0166.Text) Then
+        If Not Decimal.TryParse(J0166.Text, Nothing) Then
             J0166.Text = 0
             If ErrFLAG = False Then
                 ErrFLAG = True
@@ -585,7 +585,7 @@ Partial Public Class J070111画
 
         '全角入力の場合半角にする 小規模住居型児童養育事業（計）6.減額(法第７条の４第３項)　to　20100203
         J0167.Text = StrConv(J0167.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0167.Text) Then
+        If Not Decimal.TryParse(J0167.Text, Nothing) Then
             J0167.Text = 0
             If ErrFLAG = False Then
                 ErrFLAG = True
@@ -597,7 +597,7 @@ Partial Public Class J070111画
 
         '全角入力の場合半角にする 　（　私立　）1.補助金の前年度事業別負担金収入額（Ｄの（１４）＋（２３）＋（２４）＋（８１）＋（８２））to　20100203
         J0171.Text = StrConv(J0171.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0171.Text) Then
+        If Not Decimal.TryParse(J0171.Text, Nothing) Then
             J0171.Text = 0
             If ErrFLAG = False Then
                 ErrFLAG = True
@@ -609,7 +609,7 @@ Partial Public Class J070111画
 
         '全角入力の場合半角にする 　（　私立　）2.補助金の当年度事業別負担金収入額（Ｄの（１４）＋（２３）＋（２４）＋（８１）＋（８２））to　20100203
         J0172.Text = StrConv(J0172.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0172.Text) Then
+        If Not Decimal.TryParse(J0172.Text, Nothing) Then
             J0172.Text = 0
             If ErrFLAG = False Then
                 ErrFLAG = True
@@ -621,7 +621,7 @@ Partial Public Class J070111画
 
         '全角入力の場合半角にする 　（　私立　）4.（（１）から（３）の額が千円に満たない場合に、全国的な基準に合理的に接続する額）　to　20100203
         J0175.Text = StrConv(J0175.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0175.Text) Then
+        If Not Decimal.TryParse(J0175.Text, Nothing) Then
             J0175.Text = 0
             If ErrFLAG = False Then
                 ErrFLAG = True
@@ -633,7 +633,7 @@ Partial Public Class J070111画
 
         '全角入力の場合半角にする 　（　私立　）5.差引額（（１）＋（２）＋（３）－（４））※増加の場合マイナス　to　20100203
         J0176.Text = StrConv(J0176.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0176.Text) Then
+        If Not Decimal.TryParse(J0176.Text, Nothing) Then
             J0176.Text = 0
             If ErrFLAG = False Then
                 ErrFLAG = True
@@ -645,7 +645,7 @@ Partial Public Class J070111画
 
         '全角入力の場合半角にする 　（　私立　）6.減額(法第７条の４第３項)　to　20100203
         J0177.Text = StrConv(J0177.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0177.Text) Then
+        If Not Decimal.TryParse(J0177.Text, Nothing) Then
             J0177.Text = 0
             If ErrFLAG = False Then
                 ErrFLAG = True

@@ -25,15 +25,15 @@ Partial Public Class J07011F画
 
         ' 8 is VbStrConv.Narrow, which turns full-width characters into half-width ones. For
         ' example, "１２３４" becomes "1234" and a full-width comma becomes ",". This must run before
-        ' IsNumeric and Decimal.Parse so that those calls see half-width digits. The narrowed text
+        ' Decimal.TryParse and Decimal.Parse so that those calls see half-width digits. The narrowed text
         ' is written back into the box.
         J001101.Text = StrConv(J001101.Text, 8)
 
-        ' An empty box fails this test because IsNumeric("") is False. A blank amount therefore
+        ' An empty box fails this test because Decimal.TryParse("") is False. A blank amount therefore
         ' counts as an error and blocks the save, just like text. Text that this method already
         ' formatted, such as "1,234,567", passes. That lets the check run again on a later
         ' postback without flagging its own output.
-        If Not IsNumeric(J001101.Text) Then
+        If Not Decimal.TryParse(J001101.Text, Nothing) Then
             ' Under Option Strict Off the Integer 0 is converted to the string "0". The user's
             ' entry is replaced, so the screen no longer shows what was typed. The user sees 0 in
             ' the box that gets focus.
@@ -59,7 +59,7 @@ Partial Public Class J07011F画
         ' J0016. A failure here gets focus only if J001101 passed.
         J001201.Text = StrConv(J001201.Text, 8)
 
-        If Not IsNumeric(J001201.Text) Then
+        If Not Decimal.TryParse(J001201.Text, Nothing) Then
             J001201.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -76,7 +76,7 @@ Partial Public Class J07011F画
 
         ' A failure here is reported only if both J001101 and J001201 passed. The box is still
         ' reset to "0" either way.
-        If Not IsNumeric(J016101.Text) Then
+        If Not Decimal.TryParse(J016101.Text, Nothing) Then
             J016101.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -89,7 +89,7 @@ Partial Public Class J07011F画
         ' screen needs its own block, placed where it should rank in the focus order.
         J001401.Text = StrConv(J001401.Text, 8)
 
-        If Not IsNumeric(J001401.Text) Then
+        If Not Decimal.TryParse(J001401.Text, Nothing) Then
             J001401.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -100,7 +100,7 @@ Partial Public Class J07011F画
         End If
         J001501.Text = StrConv(J001501.Text, 8)
 
-        If Not IsNumeric(J001501.Text) Then
+        If Not Decimal.TryParse(J001501.Text, Nothing) Then
             J001501.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -112,7 +112,7 @@ Partial Public Class J07011F画
         ' J0016 is the last box checked for each suffix from 01 to 30.
         J001601.Text = StrConv(J001601.Text, 8)
 
-        If Not IsNumeric(J001601.Text) Then
+        If Not Decimal.TryParse(J001601.Text, Nothing) Then
             J001601.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -127,7 +127,7 @@ Partial Public Class J07011F画
 
         ' The same empty-is-an-error rule applies here: a blank box is set to "0" and counts as a
         ' failure.
-        If Not IsNumeric(J001102.Text) Then
+        If Not Decimal.TryParse(J001102.Text, Nothing) Then
             J001102.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -140,7 +140,7 @@ Partial Public Class J07011F画
         End If
         J001202.Text = StrConv(J001202.Text, 8)
 
-        If Not IsNumeric(J001202.Text) Then
+        If Not Decimal.TryParse(J001202.Text, Nothing) Then
             J001202.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -153,7 +153,7 @@ Partial Public Class J07011F画
         ' ranks ahead of both of those for focus.
         J016102.Text = StrConv(J016102.Text, 8)
 
-        If Not IsNumeric(J016102.Text) Then
+        If Not Decimal.TryParse(J016102.Text, Nothing) Then
             J016102.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -164,7 +164,7 @@ Partial Public Class J07011F画
         End If
         J001402.Text = StrConv(J001402.Text, 8)
 
-        If Not IsNumeric(J001402.Text) Then
+        If Not Decimal.TryParse(J001402.Text, Nothing) Then
             J001402.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -175,7 +175,7 @@ Partial Public Class J07011F画
         End If
         J001502.Text = StrConv(J001502.Text, 8)
 
-        If Not IsNumeric(J001502.Text) Then
+        If Not Decimal.TryParse(J001502.Text, Nothing) Then
             J001502.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -186,7 +186,7 @@ Partial Public Class J07011F画
         End If
         J001602.Text = StrConv(J001602.Text, 8)
 
-        If Not IsNumeric(J001602.Text) Then
+        If Not Decimal.TryParse(J001602.Text, Nothing) Then
             J001602.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -197,7 +197,7 @@ Partial Public Class J07011F画
         End If
         J001103.Text = StrConv(J001103.Text, 8)
 
-        If Not IsNumeric(J001103.Text) Then
+        If Not Decimal.TryParse(J001103.Text, Nothing) Then
             J001103.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -208,7 +208,7 @@ Partial Public Class J07011F画
         End If
         J001203.Text = StrConv(J001203.Text, 8)
 
-        If Not IsNumeric(J001203.Text) Then
+        If Not Decimal.TryParse(J001203.Text, Nothing) Then
             J001203.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -219,7 +219,7 @@ Partial Public Class J07011F画
         End If
         J016103.Text = StrConv(J016103.Text, 8)
 
-        If Not IsNumeric(J016103.Text) Then
+        If Not Decimal.TryParse(J016103.Text, Nothing) Then
             J016103.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -230,7 +230,7 @@ Partial Public Class J07011F画
         End If
         J001403.Text = StrConv(J001403.Text, 8)
 
-        If Not IsNumeric(J001403.Text) Then
+        If Not Decimal.TryParse(J001403.Text, Nothing) Then
             J001403.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -241,7 +241,7 @@ Partial Public Class J07011F画
         End If
         J001503.Text = StrConv(J001503.Text, 8)
 
-        If Not IsNumeric(J001503.Text) Then
+        If Not Decimal.TryParse(J001503.Text, Nothing) Then
             J001503.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -252,7 +252,7 @@ Partial Public Class J07011F画
         End If
         J001603.Text = StrConv(J001603.Text, 8)
 
-        If Not IsNumeric(J001603.Text) Then
+        If Not Decimal.TryParse(J001603.Text, Nothing) Then
             J001603.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -263,7 +263,7 @@ Partial Public Class J07011F画
         End If
         J001104.Text = StrConv(J001104.Text, 8)
 
-        If Not IsNumeric(J001104.Text) Then
+        If Not Decimal.TryParse(J001104.Text, Nothing) Then
             J001104.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -274,7 +274,7 @@ Partial Public Class J07011F画
         End If
         J001204.Text = StrConv(J001204.Text, 8)
 
-        If Not IsNumeric(J001204.Text) Then
+        If Not Decimal.TryParse(J001204.Text, Nothing) Then
             J001204.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -285,7 +285,7 @@ Partial Public Class J07011F画
         End If
         J016104.Text = StrConv(J016104.Text, 8)
 
-        If Not IsNumeric(J016104.Text) Then
+        If Not Decimal.TryParse(J016104.Text, Nothing) Then
             J016104.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -296,7 +296,7 @@ Partial Public Class J07011F画
         End If
         J001404.Text = StrConv(J001404.Text, 8)
 
-        If Not IsNumeric(J001404.Text) Then
+        If Not Decimal.TryParse(J001404.Text, Nothing) Then
             J001404.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -307,7 +307,7 @@ Partial Public Class J07011F画
         End If
         J001504.Text = StrConv(J001504.Text, 8)
 
-        If Not IsNumeric(J001504.Text) Then
+        If Not Decimal.TryParse(J001504.Text, Nothing) Then
             J001504.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -318,7 +318,7 @@ Partial Public Class J07011F画
         End If
         J001604.Text = StrConv(J001604.Text, 8)
 
-        If Not IsNumeric(J001604.Text) Then
+        If Not Decimal.TryParse(J001604.Text, Nothing) Then
             J001604.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -329,7 +329,7 @@ Partial Public Class J07011F画
         End If
         J001105.Text = StrConv(J001105.Text, 8)
 
-        If Not IsNumeric(J001105.Text) Then
+        If Not Decimal.TryParse(J001105.Text, Nothing) Then
             J001105.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -340,7 +340,7 @@ Partial Public Class J07011F画
         End If
         J001205.Text = StrConv(J001205.Text, 8)
 
-        If Not IsNumeric(J001205.Text) Then
+        If Not Decimal.TryParse(J001205.Text, Nothing) Then
             J001205.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -351,7 +351,7 @@ Partial Public Class J07011F画
         End If
         J016105.Text = StrConv(J016105.Text, 8)
 
-        If Not IsNumeric(J016105.Text) Then
+        If Not Decimal.TryParse(J016105.Text, Nothing) Then
             J016105.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -362,7 +362,7 @@ Partial Public Class J07011F画
         End If
         J001405.Text = StrConv(J001405.Text, 8)
 
-        If Not IsNumeric(J001405.Text) Then
+        If Not Decimal.TryParse(J001405.Text, Nothing) Then
             J001405.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -373,7 +373,7 @@ Partial Public Class J07011F画
         End If
         J001505.Text = StrConv(J001505.Text, 8)
 
-        If Not IsNumeric(J001505.Text) Then
+        If Not Decimal.TryParse(J001505.Text, Nothing) Then
             J001505.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -384,7 +384,7 @@ Partial Public Class J07011F画
         End If
         J001605.Text = StrConv(J001605.Text, 8)
 
-        If Not IsNumeric(J001605.Text) Then
+        If Not Decimal.TryParse(J001605.Text, Nothing) Then
             J001605.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -395,7 +395,7 @@ Partial Public Class J07011F画
         End If
         J001106.Text = StrConv(J001106.Text, 8)
 
-        If Not IsNumeric(J001106.Text) Then
+        If Not Decimal.TryParse(J001106.Text, Nothing) Then
             J001106.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -406,7 +406,7 @@ Partial Public Class J07011F画
         End If
         J001206.Text = StrConv(J001206.Text, 8)
 
-        If Not IsNumeric(J001206.Text) Then
+        If Not Decimal.TryParse(J001206.Text, Nothing) Then
             J001206.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -417,7 +417,7 @@ Partial Public Class J07011F画
         End If
         J016106.Text = StrConv(J016106.Text, 8)
 
-        If Not IsNumeric(J016106.Text) Then
+        If Not Decimal.TryParse(J016106.Text, Nothing) Then
             J016106.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -428,7 +428,7 @@ Partial Public Class J07011F画
         End If
         J001406.Text = StrConv(J001406.Text, 8)
 
-        If Not IsNumeric(J001406.Text) Then
+        If Not Decimal.TryParse(J001406.Text, Nothing) Then
             J001406.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -439,7 +439,7 @@ Partial Public Class J07011F画
         End If
         J001506.Text = StrConv(J001506.Text, 8)
 
-        If Not IsNumeric(J001506.Text) Then
+        If Not Decimal.TryParse(J001506.Text, Nothing) Then
             J001506.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -450,7 +450,7 @@ Partial Public Class J07011F画
         End If
         J001606.Text = StrConv(J001606.Text, 8)
 
-        If Not IsNumeric(J001606.Text) Then
+        If Not Decimal.TryParse(J001606.Text, Nothing) Then
             J001606.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -461,7 +461,7 @@ Partial Public Class J07011F画
         End If
         J001107.Text = StrConv(J001107.Text, 8)
 
-        If Not IsNumeric(J001107.Text) Then
+        If Not Decimal.TryParse(J001107.Text, Nothing) Then
             J001107.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -472,7 +472,7 @@ Partial Public Class J07011F画
         End If
         J001207.Text = StrConv(J001207.Text, 8)
 
-        If Not IsNumeric(J001207.Text) Then
+        If Not Decimal.TryParse(J001207.Text, Nothing) Then
             J001207.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -483,7 +483,7 @@ Partial Public Class J07011F画
         End If
         J016107.Text = StrConv(J016107.Text, 8)
 
-        If Not IsNumeric(J016107.Text) Then
+        If Not Decimal.TryParse(J016107.Text, Nothing) Then
             J016107.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -494,7 +494,7 @@ Partial Public Class J07011F画
         End If
         J001407.Text = StrConv(J001407.Text, 8)
 
-        If Not IsNumeric(J001407.Text) Then
+        If Not Decimal.TryParse(J001407.Text, Nothing) Then
             J001407.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -505,7 +505,7 @@ Partial Public Class J07011F画
         End If
         J001507.Text = StrConv(J001507.Text, 8)
 
-        If Not IsNumeric(J001507.Text) Then
+        If Not Decimal.TryParse(J001507.Text, Nothing) Then
             J001507.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -516,7 +516,7 @@ Partial Public Class J07011F画
         End If
         J001607.Text = StrConv(J001607.Text, 8)
 
-        If Not IsNumeric(J001607.Text) Then
+        If Not Decimal.TryParse(J001607.Text, Nothing) Then
             J001607.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -527,7 +527,7 @@ Partial Public Class J07011F画
         End If
         J001108.Text = StrConv(J001108.Text, 8)
 
-        If Not IsNumeric(J001108.Text) Then
+        If Not Decimal.TryParse(J001108.Text, Nothing) Then
             J001108.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -538,7 +538,7 @@ Partial Public Class J07011F画
         End If
         J001208.Text = StrConv(J001208.Text, 8)
 
-        If Not IsNumeric(J001208.Text) Then
+        If Not Decimal.TryParse(J001208.Text, Nothing) Then
             J001208.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -549,7 +549,7 @@ Partial Public Class J07011F画
         End If
         J016108.Text = StrConv(J016108.Text, 8)
 
-        If Not IsNumeric(J016108.Text) Then
+        If Not Decimal.TryParse(J016108.Text, Nothing) Then
             J016108.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -560,7 +560,7 @@ Partial Public Class J07011F画
         End If
         J001408.Text = StrConv(J001408.Text, 8)
 
-        If Not IsNumeric(J001408.Text) Then
+        If Not Decimal.TryParse(J001408.Text, Nothing) Then
             J001408.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -571,7 +571,7 @@ Partial Public Class J07011F画
         End If
         J001508.Text = StrConv(J001508.Text, 8)
 
-        If Not IsNumeric(J001508.Text) Then
+        If Not Decimal.TryParse(J001508.Text, Nothing) Then
             J001508.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -582,7 +582,7 @@ Partial Public Class J07011F画
         End If
         J001608.Text = StrConv(J001608.Text, 8)
 
-        If Not IsNumeric(J001608.Text) Then
+        If Not Decimal.TryParse(J001608.Text, Nothing) Then
             J001608.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -593,7 +593,7 @@ Partial Public Class J07011F画
         End If
         J001109.Text = StrConv(J001109.Text, 8)
 
-        If Not IsNumeric(J001109.Text) Then
+        If Not Decimal.TryParse(J001109.Text, Nothing) Then
             J001109.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -604,7 +604,7 @@ Partial Public Class J07011F画
         End If
         J001209.Text = StrConv(J001209.Text, 8)
 
-        If Not IsNumeric(J001209.Text) Then
+        If Not Decimal.TryParse(J001209.Text, Nothing) Then
             J001209.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -615,7 +615,7 @@ Partial Public Class J07011F画
         End If
         J016109.Text = StrConv(J016109.Text, 8)
 
-        If Not IsNumeric(J016109.Text) Then
+        If Not Decimal.TryParse(J016109.Text, Nothing) Then
             J016109.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -626,7 +626,7 @@ Partial Public Class J07011F画
         End If
         J001409.Text = StrConv(J001409.Text, 8)
 
-        If Not IsNumeric(J001409.Text) Then
+        If Not Decimal.TryParse(J001409.Text, Nothing) Then
             J001409.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -637,7 +637,7 @@ Partial Public Class J07011F画
         End If
         J001509.Text = StrConv(J001509.Text, 8)
 
-        If Not IsNumeric(J001509.Text) Then
+        If Not Decimal.TryParse(J001509.Text, Nothing) Then
             J001509.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -648,7 +648,7 @@ Partial Public Class J07011F画
         End If
         J001609.Text = StrConv(J001609.Text, 8)
 
-        If Not IsNumeric(J001609.Text) Then
+        If Not Decimal.TryParse(J001609.Text, Nothing) Then
             J001609.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -659,7 +659,7 @@ Partial Public Class J07011F画
         End If
         J001110.Text = StrConv(J001110.Text, 8)
 
-        If Not IsNumeric(J001110.Text) Then
+        If Not Decimal.TryParse(J001110.Text, Nothing) Then
             J001110.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -670,7 +670,7 @@ Partial Public Class J07011F画
         End If
         J001210.Text = StrConv(J001210.Text, 8)
 
-        If Not IsNumeric(J001210.Text) Then
+        If Not Decimal.TryParse(J001210.Text, Nothing) Then
             J001210.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -681,7 +681,7 @@ Partial Public Class J07011F画
         End If
         J016110.Text = StrConv(J016110.Text, 8)
 
-        If Not IsNumeric(J016110.Text) Then
+        If Not Decimal.TryParse(J016110.Text, Nothing) Then
             J016110.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -692,7 +692,7 @@ Partial Public Class J07011F画
         End If
         J001410.Text = StrConv(J001410.Text, 8)
 
-        If Not IsNumeric(J001410.Text) Then
+        If Not Decimal.TryParse(J001410.Text, Nothing) Then
             J001410.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -703,7 +703,7 @@ Partial Public Class J07011F画
         End If
         J001510.Text = StrConv(J001510.Text, 8)
 
-        If Not IsNumeric(J001510.Text) Then
+        If Not Decimal.TryParse(J001510.Text, Nothing) Then
             J001510.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -714,7 +714,7 @@ Partial Public Class J07011F画
         End If
         J001610.Text = StrConv(J001610.Text, 8)
 
-        If Not IsNumeric(J001610.Text) Then
+        If Not Decimal.TryParse(J001610.Text, Nothing) Then
             J001610.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -725,7 +725,7 @@ Partial Public Class J07011F画
         End If
         J001111.Text = StrConv(J001111.Text, 8)
 
-        If Not IsNumeric(J001111.Text) Then
+        If Not Decimal.TryParse(J001111.Text, Nothing) Then
             J001111.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -736,7 +736,7 @@ Partial Public Class J07011F画
         End If
         J001211.Text = StrConv(J001211.Text, 8)
 
-        If Not IsNumeric(J001211.Text) Then
+        If Not Decimal.TryParse(J001211.Text, Nothing) Then
             J001211.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -747,7 +747,7 @@ Partial Public Class J07011F画
         End If
         J016111.Text = StrConv(J016111.Text, 8)
 
-        If Not IsNumeric(J016111.Text) Then
+        If Not Decimal.TryParse(J016111.Text, Nothing) Then
             J016111.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -758,7 +758,7 @@ Partial Public Class J07011F画
         End If
         J001411.Text = StrConv(J001411.Text, 8)
 
-        If Not IsNumeric(J001411.Text) Then
+        If Not Decimal.TryParse(J001411.Text, Nothing) Then
             J001411.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -769,7 +769,7 @@ Partial Public Class J07011F画
         End If
         J001511.Text = StrConv(J001511.Text, 8)
 
-        If Not IsNumeric(J001511.Text) Then
+        If Not Decimal.TryParse(J001511.Text, Nothing) Then
             J001511.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -780,7 +780,7 @@ Partial Public Class J07011F画
         End If
         J001611.Text = StrConv(J001611.Text, 8)
 
-        If Not IsNumeric(J001611.Text) Then
+        If Not Decimal.TryParse(J001611.Text, Nothing) Then
             J001611.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -791,7 +791,7 @@ Partial Public Class J07011F画
         End If
         J001112.Text = StrConv(J001112.Text, 8)
 
-        If Not IsNumeric(J001112.Text) Then
+        If Not Decimal.TryParse(J001112.Text, Nothing) Then
             J001112.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -802,7 +802,7 @@ Partial Public Class J07011F画
         End If
         J001212.Text = StrConv(J001212.Text, 8)
 
-        If Not IsNumeric(J001212.Text) Then
+        If Not Decimal.TryParse(J001212.Text, Nothing) Then
             J001212.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -813,7 +813,7 @@ Partial Public Class J07011F画
         End If
         J016112.Text = StrConv(J016112.Text, 8)
 
-        If Not IsNumeric(J016112.Text) Then
+        If Not Decimal.TryParse(J016112.Text, Nothing) Then
             J016112.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -824,7 +824,7 @@ Partial Public Class J07011F画
         End If
         J001412.Text = StrConv(J001412.Text, 8)
 
-        If Not IsNumeric(J001412.Text) Then
+        If Not Decimal.TryParse(J001412.Text, Nothing) Then
             J001412.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -835,7 +835,7 @@ Partial Public Class J07011F画
         End If
         J001512.Text = StrConv(J001512.Text, 8)
 
-        If Not IsNumeric(J001512.Text) Then
+        If Not Decimal.TryParse(J001512.Text, Nothing) Then
             J001512.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -846,7 +846,7 @@ Partial Public Class J07011F画
         End If
         J001612.Text = StrConv(J001612.Text, 8)
 
-        If Not IsNumeric(J001612.Text) Then
+        If Not Decimal.TryParse(J001612.Text, Nothing) Then
             J001612.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -857,7 +857,7 @@ Partial Public Class J07011F画
         End If
         J001113.Text = StrConv(J001113.Text, 8)
 
-        If Not IsNumeric(J001113.Text) Then
+        If Not Decimal.TryParse(J001113.Text, Nothing) Then
             J001113.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -868,7 +868,7 @@ Partial Public Class J07011F画
         End If
         J001213.Text = StrConv(J001213.Text, 8)
 
-        If Not IsNumeric(J001213.Text) Then
+        If Not Decimal.TryParse(J001213.Text, Nothing) Then
             J001213.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -879,7 +879,7 @@ Partial Public Class J07011F画
         End If
         J016113.Text = StrConv(J016113.Text, 8)
 
-        If Not IsNumeric(J016113.Text) Then
+        If Not Decimal.TryParse(J016113.Text, Nothing) Then
             J016113.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -890,7 +890,7 @@ Partial Public Class J07011F画
         End If
         J001413.Text = StrConv(J001413.Text, 8)
 
-        If Not IsNumeric(J001413.Text) Then
+        If Not Decimal.TryParse(J001413.Text, Nothing) Then
             J001413.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -901,7 +901,7 @@ Partial Public Class J07011F画
         End If
         J001513.Text = StrConv(J001513.Text, 8)
 
-        If Not IsNumeric(J001513.Text) Then
+        If Not Decimal.TryParse(J001513.Text, Nothing) Then
             J001513.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -912,7 +912,7 @@ Partial Public Class J07011F画
         End If
         J001613.Text = StrConv(J001613.Text, 8)
 
-        If Not IsNumeric(J001613.Text) Then
+        If Not Decimal.TryParse(J001613.Text, Nothing) Then
             J001613.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -923,7 +923,7 @@ Partial Public Class J07011F画
         End If
         J001114.Text = StrConv(J001114.Text, 8)
 
-        If Not IsNumeric(J001114.Text) Then
+        If Not Decimal.TryParse(J001114.Text, Nothing) Then
             J001114.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -934,7 +934,7 @@ Partial Public Class J07011F画
         End If
         J001214.Text = StrConv(J001214.Text, 8)
 
-        If Not IsNumeric(J001214.Text) Then
+        If Not Decimal.TryParse(J001214.Text, Nothing) Then
             J001214.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -945,7 +945,7 @@ Partial Public Class J07011F画
         End If
         J016114.Text = StrConv(J016114.Text, 8)
 
-        If Not IsNumeric(J016114.Text) Then
+        If Not Decimal.TryParse(J016114.Text, Nothing) Then
             J016114.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -956,7 +956,7 @@ Partial Public Class J07011F画
         End If
         J001414.Text = StrConv(J001414.Text, 8)
 
-        If Not IsNumeric(J001414.Text) Then
+        If Not Decimal.TryParse(J001414.Text, Nothing) Then
             J001414.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -967,7 +967,7 @@ Partial Public Class J07011F画
         End If
         J001514.Text = StrConv(J001514.Text, 8)
 
-        If Not IsNumeric(J001514.Text) Then
+        If Not Decimal.TryParse(J001514.Text, Nothing) Then
             J001514.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -978,7 +978,7 @@ Partial Public Class J07011F画
         End If
         J001614.Text = StrConv(J001614.Text, 8)
 
-        If Not IsNumeric(J001614.Text) Then
+        If Not Decimal.TryParse(J001614.Text, Nothing) Then
             J001614.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -989,7 +989,7 @@ Partial Public Class J07011F画
         End If
         J001115.Text = StrConv(J001115.Text, 8)
 
-        If Not IsNumeric(J001115.Text) Then
+        If Not Decimal.TryParse(J001115.Text, Nothing) Then
             J001115.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1000,7 +1000,7 @@ Partial Public Class J07011F画
         End If
         J001215.Text = StrConv(J001215.Text, 8)
 
-        If Not IsNumeric(J001215.Text) Then
+        If Not Decimal.TryParse(J001215.Text, Nothing) Then
             J001215.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1011,7 +1011,7 @@ Partial Public Class J07011F画
         End If
         J016115.Text = StrConv(J016115.Text, 8)
 
-        If Not IsNumeric(J016115.Text) Then
+        If Not Decimal.TryParse(J016115.Text, Nothing) Then
             J016115.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1022,7 +1022,7 @@ Partial Public Class J07011F画
         End If
         J001415.Text = StrConv(J001415.Text, 8)
 
-        If Not IsNumeric(J001415.Text) Then
+        If Not Decimal.TryParse(J001415.Text, Nothing) Then
             J001415.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1033,7 +1033,7 @@ Partial Public Class J07011F画
         End If
         J001515.Text = StrConv(J001515.Text, 8)
 
-        If Not IsNumeric(J001515.Text) Then
+        If Not Decimal.TryParse(J001515.Text, Nothing) Then
             J001515.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1044,7 +1044,7 @@ Partial Public Class J07011F画
         End If
         J001615.Text = StrConv(J001615.Text, 8)
 
-        If Not IsNumeric(J001615.Text) Then
+        If Not Decimal.TryParse(J001615.Text, Nothing) Then
             J001615.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1055,7 +1055,7 @@ Partial Public Class J07011F画
         End If
         J001116.Text = StrConv(J001116.Text, 8)
 
-        If Not IsNumeric(J001116.Text) Then
+        If Not Decimal.TryParse(J001116.Text, Nothing) Then
             J001116.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1066,7 +1066,7 @@ Partial Public Class J07011F画
         End If
         J001216.Text = StrConv(J001216.Text, 8)
 
-        If Not IsNumeric(J001216.Text) Then
+        If Not Decimal.TryParse(J001216.Text, Nothing) Then
             J001216.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1077,7 +1077,7 @@ Partial Public Class J07011F画
         End If
         J016116.Text = StrConv(J016116.Text, 8)
 
-        If Not IsNumeric(J016116.Text) Then
+        If Not Decimal.TryParse(J016116.Text, Nothing) Then
             J016116.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1088,7 +1088,7 @@ Partial Public Class J07011F画
         End If
         J001416.Text = StrConv(J001416.Text, 8)
 
-        If Not IsNumeric(J001416.Text) Then
+        If Not Decimal.TryParse(J001416.Text, Nothing) Then
             J001416.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1099,7 +1099,7 @@ Partial Public Class J07011F画
         End If
         J001516.Text = StrConv(J001516.Text, 8)
 
-        If Not IsNumeric(J001516.Text) Then
+        If Not Decimal.TryParse(J001516.Text, Nothing) Then
             J001516.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1110,7 +1110,7 @@ Partial Public Class J07011F画
         End If
         J001616.Text = StrConv(J001616.Text, 8)
 
-        If Not IsNumeric(J001616.Text) Then
+        If Not Decimal.TryParse(J001616.Text, Nothing) Then
             J001616.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1121,7 +1121,7 @@ Partial Public Class J07011F画
         End If
         J001117.Text = StrConv(J001117.Text, 8)
 
-        If Not IsNumeric(J001117.Text) Then
+        If Not Decimal.TryParse(J001117.Text, Nothing) Then
             J001117.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1132,7 +1132,7 @@ Partial Public Class J07011F画
         End If
         J001217.Text = StrConv(J001217.Text, 8)
 
-        If Not IsNumeric(J001217.Text) Then
+        If Not Decimal.TryParse(J001217.Text, Nothing) Then
             J001217.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1143,7 +1143,7 @@ Partial Public Class J07011F画
         End If
         J016117.Text = StrConv(J016117.Text, 8)
 
-        If Not IsNumeric(J016117.Text) Then
+        If Not Decimal.TryParse(J016117.Text, Nothing) Then
             J016117.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1154,7 +1154,7 @@ Partial Public Class J07011F画
         End If
         J001417.Text = StrConv(J001417.Text, 8)
 
-        If Not IsNumeric(J001417.Text) Then
+        If Not Decimal.TryParse(J001417.Text, Nothing) Then
             J001417.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1165,7 +1165,7 @@ Partial Public Class J07011F画
         End If
         J001517.Text = StrConv(J001517.Text, 8)
 
-        If Not IsNumeric(J001517.Text) Then
+        If Not Decimal.TryParse(J001517.Text, Nothing) Then
             J001517.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1176,7 +1176,7 @@ Partial Public Class J07011F画
         End If
         J001617.Text = StrConv(J001617.Text, 8)
 
-        If Not IsNumeric(J001617.Text) Then
+        If Not Decimal.TryParse(J001617.Text, Nothing) Then
             J001617.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1187,7 +1187,7 @@ Partial Public Class J07011F画
         End If
         J001118.Text = StrConv(J001118.Text, 8)
 
-        If Not IsNumeric(J001118.Text) Then
+        If Not Decimal.TryParse(J001118.Text, Nothing) Then
             J001118.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1198,7 +1198,7 @@ Partial Public Class J07011F画
         End If
         J001218.Text = StrConv(J001218.Text, 8)
 
-        If Not IsNumeric(J001218.Text) Then
+        If Not Decimal.TryParse(J001218.Text, Nothing) Then
             J001218.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1209,7 +1209,7 @@ Partial Public Class J07011F画
         End If
         J016118.Text = StrConv(J016118.Text, 8)
 
-        If Not IsNumeric(J016118.Text) Then
+        If Not Decimal.TryParse(J016118.Text, Nothing) Then
             J016118.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1220,7 +1220,7 @@ Partial Public Class J07011F画
         End If
         J001418.Text = StrConv(J001418.Text, 8)
 
-        If Not IsNumeric(J001418.Text) Then
+        If Not Decimal.TryParse(J001418.Text, Nothing) Then
             J001418.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1231,7 +1231,7 @@ Partial Public Class J07011F画
         End If
         J001518.Text = StrConv(J001518.Text, 8)
 
-        If Not IsNumeric(J001518.Text) Then
+        If Not Decimal.TryParse(J001518.Text, Nothing) Then
             J001518.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1242,7 +1242,7 @@ Partial Public Class J07011F画
         End If
         J001618.Text = StrConv(J001618.Text, 8)
 
-        If Not IsNumeric(J001618.Text) Then
+        If Not Decimal.TryParse(J001618.Text, Nothing) Then
             J001618.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1253,7 +1253,7 @@ Partial Public Class J07011F画
         End If
         J001119.Text = StrConv(J001119.Text, 8)
 
-        If Not IsNumeric(J001119.Text) Then
+        If Not Decimal.TryParse(J001119.Text, Nothing) Then
             J001119.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1264,7 +1264,7 @@ Partial Public Class J07011F画
         End If
         J001219.Text = StrConv(J001219.Text, 8)
 
-        If Not IsNumeric(J001219.Text) Then
+        If Not Decimal.TryParse(J001219.Text, Nothing) Then
             J001219.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1275,7 +1275,7 @@ Partial Public Class J07011F画
         End If
         J016119.Text = StrConv(J016119.Text, 8)
 
-        If Not IsNumeric(J016119.Text) Then
+        If Not Decimal.TryParse(J016119.Text, Nothing) Then
             J016119.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1286,7 +1286,7 @@ Partial Public Class J07011F画
         End If
         J001419.Text = StrConv(J001419.Text, 8)
 
-        If Not IsNumeric(J001419.Text) Then
+        If Not Decimal.TryParse(J001419.Text, Nothing) Then
             J001419.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1297,7 +1297,7 @@ Partial Public Class J07011F画
         End If
         J001519.Text = StrConv(J001519.Text, 8)
 
-        If Not IsNumeric(J001519.Text) Then
+        If Not Decimal.TryParse(J001519.Text, Nothing) Then
             J001519.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1308,7 +1308,7 @@ Partial Public Class J07011F画
         End If
         J001619.Text = StrConv(J001619.Text, 8)
 
-        If Not IsNumeric(J001619.Text) Then
+        If Not Decimal.TryParse(J001619.Text, Nothing) Then
             J001619.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1319,7 +1319,7 @@ Partial Public Class J07011F画
         End If
         J001120.Text = StrConv(J001120.Text, 8)
 
-        If Not IsNumeric(J001120.Text) Then
+        If Not Decimal.TryParse(J001120.Text, Nothing) Then
             J001120.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1330,7 +1330,7 @@ Partial Public Class J07011F画
         End If
         J001220.Text = StrConv(J001220.Text, 8)
 
-        If Not IsNumeric(J001220.Text) Then
+        If Not Decimal.TryParse(J001220.Text, Nothing) Then
             J001220.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1341,7 +1341,7 @@ Partial Public Class J07011F画
         End If
         J016120.Text = StrConv(J016120.Text, 8)
 
-        If Not IsNumeric(J016120.Text) Then
+        If Not Decimal.TryParse(J016120.Text, Nothing) Then
             J016120.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1352,7 +1352,7 @@ Partial Public Class J07011F画
         End If
         J001420.Text = StrConv(J001420.Text, 8)
 
-        If Not IsNumeric(J001420.Text) Then
+        If Not Decimal.TryParse(J001420.Text, Nothing) Then
             J001420.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1363,7 +1363,7 @@ Partial Public Class J07011F画
         End If
         J001520.Text = StrConv(J001520.Text, 8)
 
-        If Not IsNumeric(J001520.Text) Then
+        If Not Decimal.TryParse(J001520.Text, Nothing) Then
             J001520.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1374,7 +1374,7 @@ Partial Public Class J07011F画
         End If
         J001620.Text = StrConv(J001620.Text, 8)
 
-        If Not IsNumeric(J001620.Text) Then
+        If Not Decimal.TryParse(J001620.Text, Nothing) Then
             J001620.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1385,7 +1385,7 @@ Partial Public Class J07011F画
         End If
         J001121.Text = StrConv(J001121.Text, 8)
 
-        If Not IsNumeric(J001121.Text) Then
+        If Not Decimal.TryParse(J001121.Text, Nothing) Then
             J001121.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1396,7 +1396,7 @@ Partial Public Class J07011F画
         End If
         J001221.Text = StrConv(J001221.Text, 8)
 
-        If Not IsNumeric(J001221.Text) Then
+        If Not Decimal.TryParse(J001221.Text, Nothing) Then
             J001221.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1407,7 +1407,7 @@ Partial Public Class J07011F画
         End If
         J016121.Text = StrConv(J016121.Text, 8)
 
-        If Not IsNumeric(J016121.Text) Then
+        If Not Decimal.TryParse(J016121.Text, Nothing) Then
             J016121.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1418,7 +1418,7 @@ Partial Public Class J07011F画
         End If
         J001421.Text = StrConv(J001421.Text, 8)
 
-        If Not IsNumeric(J001421.Text) Then
+        If Not Decimal.TryParse(J001421.Text, Nothing) Then
             J001421.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1429,7 +1429,7 @@ Partial Public Class J07011F画
         End If
         J001521.Text = StrConv(J001521.Text, 8)
 
-        If Not IsNumeric(J001521.Text) Then
+        If Not Decimal.TryParse(J001521.Text, Nothing) Then
             J001521.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1440,7 +1440,7 @@ Partial Public Class J07011F画
         End If
         J001621.Text = StrConv(J001621.Text, 8)
 
-        If Not IsNumeric(J001621.Text) Then
+        If Not Decimal.TryParse(J001621.Text, Nothing) Then
             J001621.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1451,7 +1451,7 @@ Partial Public Class J07011F画
         End If
         J001122.Text = StrConv(J001122.Text, 8)
 
-        If Not IsNumeric(J001122.Text) Then
+        If Not Decimal.TryParse(J001122.Text, Nothing) Then
             J001122.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1462,7 +1462,7 @@ Partial Public Class J07011F画
         End If
         J001222.Text = StrConv(J001222.Text, 8)
 
-        If Not IsNumeric(J001222.Text) Then
+        If Not Decimal.TryParse(J001222.Text, Nothing) Then
             J001222.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1473,7 +1473,7 @@ Partial Public Class J07011F画
         End If
         J016122.Text = StrConv(J016122.Text, 8)
 
-        If Not IsNumeric(J016122.Text) Then
+        If Not Decimal.TryParse(J016122.Text, Nothing) Then
             J016122.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1484,7 +1484,7 @@ Partial Public Class J07011F画
         End If
         J001422.Text = StrConv(J001422.Text, 8)
 
-        If Not IsNumeric(J001422.Text) Then
+        If Not Decimal.TryParse(J001422.Text, Nothing) Then
             J001422.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1495,7 +1495,7 @@ Partial Public Class J07011F画
         End If
         J001522.Text = StrConv(J001522.Text, 8)
 
-        If Not IsNumeric(J001522.Text) Then
+        If Not Decimal.TryParse(J001522.Text, Nothing) Then
             J001522.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1506,7 +1506,7 @@ Partial Public Class J07011F画
         End If
         J001622.Text = StrConv(J001622.Text, 8)
 
-        If Not IsNumeric(J001622.Text) Then
+        If Not Decimal.TryParse(J001622.Text, Nothing) Then
             J001622.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1517,7 +1517,7 @@ Partial Public Class J07011F画
         End If
         J001123.Text = StrConv(J001123.Text, 8)
 
-        If Not IsNumeric(J001123.Text) Then
+        If Not Decimal.TryParse(J001123.Text, Nothing) Then
             J001123.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1528,7 +1528,7 @@ Partial Public Class J07011F画
         End If
         J001223.Text = StrConv(J001223.Text, 8)
 
-        If Not IsNumeric(J001223.Text) Then
+        If Not Decimal.TryParse(J001223.Text, Nothing) Then
             J001223.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1539,7 +1539,7 @@ Partial Public Class J07011F画
         End If
         J016123.Text = StrConv(J016123.Text, 8)
 
-        If Not IsNumeric(J016123.Text) Then
+        If Not Decimal.TryParse(J016123.Text, Nothing) Then
             J016123.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1550,7 +1550,7 @@ Partial Public Class J07011F画
         End If
         J001423.Text = StrConv(J001423.Text, 8)
 
-        If Not IsNumeric(J001423.Text) Then
+        If Not Decimal.TryParse(J001423.Text, Nothing) Then
             J001423.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1561,7 +1561,7 @@ Partial Public Class J07011F画
         End If
         J001523.Text = StrConv(J001523.Text, 8)
 
-        If Not IsNumeric(J001523.Text) Then
+        If Not Decimal.TryParse(J001523.Text, Nothing) Then
             J001523.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1572,7 +1572,7 @@ Partial Public Class J07011F画
         End If
         J001623.Text = StrConv(J001623.Text, 8)
 
-        If Not IsNumeric(J001623.Text) Then
+        If Not Decimal.TryParse(J001623.Text, Nothing) Then
             J001623.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1583,7 +1583,7 @@ Partial Public Class J07011F画
         End If
         J001124.Text = StrConv(J001124.Text, 8)
 
-        If Not IsNumeric(J001124.Text) Then
+        If Not Decimal.TryParse(J001124.Text, Nothing) Then
             J001124.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1594,7 +1594,7 @@ Partial Public Class J07011F画
         End If
         J001224.Text = StrConv(J001224.Text, 8)
 
-        If Not IsNumeric(J001224.Text) Then
+        If Not Decimal.TryParse(J001224.Text, Nothing) Then
             J001224.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1605,7 +1605,7 @@ Partial Public Class J07011F画
         End If
         J016124.Text = StrConv(J016124.Text, 8)
 
-        If Not IsNumeric(J016124.Text) Then
+        If Not Decimal.TryParse(J016124.Text, Nothing) Then
             J016124.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1616,7 +1616,7 @@ Partial Public Class J07011F画
         End If
         J001424.Text = StrConv(J001424.Text, 8)
 
-        If Not IsNumeric(J001424.Text) Then
+        If Not Decimal.TryParse(J001424.Text, Nothing) Then
             J001424.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1627,7 +1627,7 @@ Partial Public Class J07011F画
         End If
         J001524.Text = StrConv(J001524.Text, 8)
 
-        If Not IsNumeric(J001524.Text) Then
+        If Not Decimal.TryParse(J001524.Text, Nothing) Then
             J001524.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1638,7 +1638,7 @@ Partial Public Class J07011F画
         End If
         J001624.Text = StrConv(J001624.Text, 8)
 
-        If Not IsNumeric(J001624.Text) Then
+        If Not Decimal.TryParse(J001624.Text, Nothing) Then
             J001624.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1649,7 +1649,7 @@ Partial Public Class J07011F画
         End If
         J001125.Text = StrConv(J001125.Text, 8)
 
-        If Not IsNumeric(J001125.Text) Then
+        If Not Decimal.TryParse(J001125.Text, Nothing) Then
             J001125.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1660,7 +1660,7 @@ Partial Public Class J07011F画
         End If
         J001225.Text = StrConv(J001225.Text, 8)
 
-        If Not IsNumeric(J001225.Text) Then
+        If Not Decimal.TryParse(J001225.Text, Nothing) Then
             J001225.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1671,7 +1671,7 @@ Partial Public Class J07011F画
         End If
         J016125.Text = StrConv(J016125.Text, 8)
 
-        If Not IsNumeric(J016125.Text) Then
+        If Not Decimal.TryParse(J016125.Text, Nothing) Then
             J016125.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1682,7 +1682,7 @@ Partial Public Class J07011F画
         End If
         J001425.Text = StrConv(J001425.Text, 8)
 
-        If Not IsNumeric(J001425.Text) Then
+        If Not Decimal.TryParse(J001425.Text, Nothing) Then
             J001425.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1693,7 +1693,7 @@ Partial Public Class J07011F画
         End If
         J001525.Text = StrConv(J001525.Text, 8)
 
-        If Not IsNumeric(J001525.Text) Then
+        If Not Decimal.TryParse(J001525.Text, Nothing) Then
             J001525.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1704,7 +1704,7 @@ Partial Public Class J07011F画
         End If
         J001625.Text = StrConv(J001625.Text, 8)
 
-        If Not IsNumeric(J001625.Text) Then
+        If Not Decimal.TryParse(J001625.Text, Nothing) Then
             J001625.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1715,7 +1715,7 @@ Partial Public Class J07011F画
         End If
         J001126.Text = StrConv(J001126.Text, 8)
 
-        If Not IsNumeric(J001126.Text) Then
+        If Not Decimal.TryParse(J001126.Text, Nothing) Then
             J001126.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1726,7 +1726,7 @@ Partial Public Class J07011F画
         End If
         J001226.Text = StrConv(J001226.Text, 8)
 
-        If Not IsNumeric(J001226.Text) Then
+        If Not Decimal.TryParse(J001226.Text, Nothing) Then
             J001226.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1737,7 +1737,7 @@ Partial Public Class J07011F画
         End If
         J016126.Text = StrConv(J016126.Text, 8)
 
-        If Not IsNumeric(J016126.Text) Then
+        If Not Decimal.TryParse(J016126.Text, Nothing) Then
             J016126.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1748,7 +1748,7 @@ Partial Public Class J07011F画
         End If
         J001426.Text = StrConv(J001426.Text, 8)
 
-        If Not IsNumeric(J001426.Text) Then
+        If Not Decimal.TryParse(J001426.Text, Nothing) Then
             J001426.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1759,7 +1759,7 @@ Partial Public Class J07011F画
         End If
         J001526.Text = StrConv(J001526.Text, 8)
 
-        If Not IsNumeric(J001526.Text) Then
+        If Not Decimal.TryParse(J001526.Text, Nothing) Then
             J001526.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1770,7 +1770,7 @@ Partial Public Class J07011F画
         End If
         J001626.Text = StrConv(J001626.Text, 8)
 
-        If Not IsNumeric(J001626.Text) Then
+        If Not Decimal.TryParse(J001626.Text, Nothing) Then
             J001626.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1781,7 +1781,7 @@ Partial Public Class J07011F画
         End If
         J001127.Text = StrConv(J001127.Text, 8)
 
-        If Not IsNumeric(J001127.Text) Then
+        If Not Decimal.TryParse(J001127.Text, Nothing) Then
             J001127.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1792,7 +1792,7 @@ Partial Public Class J07011F画
         End If
         J001227.Text = StrConv(J001227.Text, 8)
 
-        If Not IsNumeric(J001227.Text) Then
+        If Not Decimal.TryParse(J001227.Text, Nothing) Then
             J001227.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1803,7 +1803,7 @@ Partial Public Class J07011F画
         End If
         J016127.Text = StrConv(J016127.Text, 8)
 
-        If Not IsNumeric(J016127.Text) Then
+        If Not Decimal.TryParse(J016127.Text, Nothing) Then
             J016127.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1814,7 +1814,7 @@ Partial Public Class J07011F画
         End If
         J001427.Text = StrConv(J001427.Text, 8)
 
-        If Not IsNumeric(J001427.Text) Then
+        If Not Decimal.TryParse(J001427.Text, Nothing) Then
             J001427.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1825,7 +1825,7 @@ Partial Public Class J07011F画
         End If
         J001527.Text = StrConv(J001527.Text, 8)
 
-        If Not IsNumeric(J001527.Text) Then
+        If Not Decimal.TryParse(J001527.Text, Nothing) Then
             J001527.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1836,7 +1836,7 @@ Partial Public Class J07011F画
         End If
         J001627.Text = StrConv(J001627.Text, 8)
 
-        If Not IsNumeric(J001627.Text) Then
+        If Not Decimal.TryParse(J001627.Text, Nothing) Then
             J001627.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1847,7 +1847,7 @@ Partial Public Class J07011F画
         End If
         J001128.Text = StrConv(J001128.Text, 8)
 
-        If Not IsNumeric(J001128.Text) Then
+        If Not Decimal.TryParse(J001128.Text, Nothing) Then
             J001128.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1858,7 +1858,7 @@ Partial Public Class J07011F画
         End If
         J001228.Text = StrConv(J001228.Text, 8)
 
-        If Not IsNumeric(J001228.Text) Then
+        If Not Decimal.TryParse(J001228.Text, Nothing) Then
             J001228.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1869,7 +1869,7 @@ Partial Public Class J07011F画
         End If
         J016128.Text = StrConv(J016128.Text, 8)
 
-        If Not IsNumeric(J016128.Text) Then
+        If Not Decimal.TryParse(J016128.Text, Nothing) Then
             J016128.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1880,7 +1880,7 @@ Partial Public Class J07011F画
         End If
         J001428.Text = StrConv(J001428.Text, 8)
 
-        If Not IsNumeric(J001428.Text) Then
+        If Not Decimal.TryParse(J001428.Text, Nothing) Then
             J001428.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1891,7 +1891,7 @@ Partial Public Class J07011F画
         End If
         J001528.Text = StrConv(J001528.Text, 8)
 
-        If Not IsNumeric(J001528.Text) Then
+        If Not Decimal.TryParse(J001528.Text, Nothing) Then
             J001528.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1902,7 +1902,7 @@ Partial Public Class J07011F画
         End If
         J001628.Text = StrConv(J001628.Text, 8)
 
-        If Not IsNumeric(J001628.Text) Then
+        If Not Decimal.TryParse(J001628.Text, Nothing) Then
             J001628.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1913,7 +1913,7 @@ Partial Public Class J07011F画
         End If
         J001129.Text = StrConv(J001129.Text, 8)
 
-        If Not IsNumeric(J001129.Text) Then
+        If Not Decimal.TryParse(J001129.Text, Nothing) Then
             J001129.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1924,7 +1924,7 @@ Partial Public Class J07011F画
         End If
         J001229.Text = StrConv(J001229.Text, 8)
 
-        If Not IsNumeric(J001229.Text) Then
+        If Not Decimal.TryParse(J001229.Text, Nothing) Then
             J001229.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1935,7 +1935,7 @@ Partial Public Class J07011F画
         End If
         J016129.Text = StrConv(J016129.Text, 8)
 
-        If Not IsNumeric(J016129.Text) Then
+        If Not Decimal.TryParse(J016129.Text, Nothing) Then
             J016129.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1946,7 +1946,7 @@ Partial Public Class J07011F画
         End If
         J001429.Text = StrConv(J001429.Text, 8)
 
-        If Not IsNumeric(J001429.Text) Then
+        If Not Decimal.TryParse(J001429.Text, Nothing) Then
             J001429.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1957,7 +1957,7 @@ Partial Public Class J07011F画
         End If
         J001529.Text = StrConv(J001529.Text, 8)
 
-        If Not IsNumeric(J001529.Text) Then
+        If Not Decimal.TryParse(J001529.Text, Nothing) Then
             J001529.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1968,7 +1968,7 @@ Partial Public Class J07011F画
         End If
         J001629.Text = StrConv(J001629.Text, 8)
 
-        If Not IsNumeric(J001629.Text) Then
+        If Not Decimal.TryParse(J001629.Text, Nothing) Then
             J001629.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1979,7 +1979,7 @@ Partial Public Class J07011F画
         End If
         J001130.Text = StrConv(J001130.Text, 8)
 
-        If Not IsNumeric(J001130.Text) Then
+        If Not Decimal.TryParse(J001130.Text, Nothing) Then
             J001130.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -1990,7 +1990,7 @@ Partial Public Class J07011F画
         End If
         J001230.Text = StrConv(J001230.Text, 8)
 
-        If Not IsNumeric(J001230.Text) Then
+        If Not Decimal.TryParse(J001230.Text, Nothing) Then
             J001230.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2002,7 +2002,7 @@ Partial Public Class J07011F画
         ' J016130 is the last J0161 box. No J016131 to J016160 are checked.
         J016130.Text = StrConv(J016130.Text, 8)
 
-        If Not IsNumeric(J016130.Text) Then
+        If Not Decimal.TryParse(J016130.Text, Nothing) Then
             J016130.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2013,7 +2013,7 @@ Partial Public Class J07011F画
         End If
         J001430.Text = StrConv(J001430.Text, 8)
 
-        If Not IsNumeric(J001430.Text) Then
+        If Not Decimal.TryParse(J001430.Text, Nothing) Then
             J001430.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2024,7 +2024,7 @@ Partial Public Class J07011F画
         End If
         J001530.Text = StrConv(J001530.Text, 8)
 
-        If Not IsNumeric(J001530.Text) Then
+        If Not Decimal.TryParse(J001530.Text, Nothing) Then
             J001530.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2037,7 +2037,7 @@ Partial Public Class J07011F画
         ' suffixes 31 to 60.
         J001630.Text = StrConv(J001630.Text, 8)
 
-        If Not IsNumeric(J001630.Text) Then
+        If Not Decimal.TryParse(J001630.Text, Nothing) Then
             J001630.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2050,7 +2050,7 @@ Partial Public Class J07011F画
         ' J0015. A failure here gets focus only if all 180 boxes of suffixes 01 to 30 passed.
         J001131.Text = StrConv(J001131.Text, 8)
 
-        If Not IsNumeric(J001131.Text) Then
+        If Not Decimal.TryParse(J001131.Text, Nothing) Then
             J001131.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2061,7 +2061,7 @@ Partial Public Class J07011F画
         End If
         J001231.Text = StrConv(J001231.Text, 8)
 
-        If Not IsNumeric(J001231.Text) Then
+        If Not Decimal.TryParse(J001231.Text, Nothing) Then
             J001231.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2073,7 +2073,7 @@ Partial Public Class J07011F画
         ' Here J001431 follows J001231 directly, because suffix 31 has no J0161 box.
         J001431.Text = StrConv(J001431.Text, 8)
 
-        If Not IsNumeric(J001431.Text) Then
+        If Not Decimal.TryParse(J001431.Text, Nothing) Then
             J001431.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2085,7 +2085,7 @@ Partial Public Class J07011F画
         ' J001531 is the last box for suffix 31. The next step moves on to suffix 32.
         J001531.Text = StrConv(J001531.Text, 8)
 
-        If Not IsNumeric(J001531.Text) Then
+        If Not Decimal.TryParse(J001531.Text, Nothing) Then
             J001531.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2096,7 +2096,7 @@ Partial Public Class J07011F画
         End If
         J001132.Text = StrConv(J001132.Text, 8)
 
-        If Not IsNumeric(J001132.Text) Then
+        If Not Decimal.TryParse(J001132.Text, Nothing) Then
             J001132.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2107,7 +2107,7 @@ Partial Public Class J07011F画
         End If
         J001232.Text = StrConv(J001232.Text, 8)
 
-        If Not IsNumeric(J001232.Text) Then
+        If Not Decimal.TryParse(J001232.Text, Nothing) Then
             J001232.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2118,7 +2118,7 @@ Partial Public Class J07011F画
         End If
         J001432.Text = StrConv(J001432.Text, 8)
 
-        If Not IsNumeric(J001432.Text) Then
+        If Not Decimal.TryParse(J001432.Text, Nothing) Then
             J001432.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2129,7 +2129,7 @@ Partial Public Class J07011F画
         End If
         J001532.Text = StrConv(J001532.Text, 8)
 
-        If Not IsNumeric(J001532.Text) Then
+        If Not Decimal.TryParse(J001532.Text, Nothing) Then
             J001532.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2140,7 +2140,7 @@ Partial Public Class J07011F画
         End If
         J001133.Text = StrConv(J001133.Text, 8)
 
-        If Not IsNumeric(J001133.Text) Then
+        If Not Decimal.TryParse(J001133.Text, Nothing) Then
             J001133.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2151,7 +2151,7 @@ Partial Public Class J07011F画
         End If
         J001233.Text = StrConv(J001233.Text, 8)
 
-        If Not IsNumeric(J001233.Text) Then
+        If Not Decimal.TryParse(J001233.Text, Nothing) Then
             J001233.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2162,7 +2162,7 @@ Partial Public Class J07011F画
         End If
         J001433.Text = StrConv(J001433.Text, 8)
 
-        If Not IsNumeric(J001433.Text) Then
+        If Not Decimal.TryParse(J001433.Text, Nothing) Then
             J001433.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2173,7 +2173,7 @@ Partial Public Class J07011F画
         End If
         J001533.Text = StrConv(J001533.Text, 8)
 
-        If Not IsNumeric(J001533.Text) Then
+        If Not Decimal.TryParse(J001533.Text, Nothing) Then
             J001533.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2184,7 +2184,7 @@ Partial Public Class J07011F画
         End If
         J001134.Text = StrConv(J001134.Text, 8)
 
-        If Not IsNumeric(J001134.Text) Then
+        If Not Decimal.TryParse(J001134.Text, Nothing) Then
             J001134.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2195,7 +2195,7 @@ Partial Public Class J07011F画
         End If
         J001234.Text = StrConv(J001234.Text, 8)
 
-        If Not IsNumeric(J001234.Text) Then
+        If Not Decimal.TryParse(J001234.Text, Nothing) Then
             J001234.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2206,7 +2206,7 @@ Partial Public Class J07011F画
         End If
         J001434.Text = StrConv(J001434.Text, 8)
 
-        If Not IsNumeric(J001434.Text) Then
+        If Not Decimal.TryParse(J001434.Text, Nothing) Then
             J001434.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2217,7 +2217,7 @@ Partial Public Class J07011F画
         End If
         J001534.Text = StrConv(J001534.Text, 8)
 
-        If Not IsNumeric(J001534.Text) Then
+        If Not Decimal.TryParse(J001534.Text, Nothing) Then
             J001534.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2228,7 +2228,7 @@ Partial Public Class J07011F画
         End If
         J001135.Text = StrConv(J001135.Text, 8)
 
-        If Not IsNumeric(J001135.Text) Then
+        If Not Decimal.TryParse(J001135.Text, Nothing) Then
             J001135.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2239,7 +2239,7 @@ Partial Public Class J07011F画
         End If
         J001235.Text = StrConv(J001235.Text, 8)
 
-        If Not IsNumeric(J001235.Text) Then
+        If Not Decimal.TryParse(J001235.Text, Nothing) Then
             J001235.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2250,7 +2250,7 @@ Partial Public Class J07011F画
         End If
         J001435.Text = StrConv(J001435.Text, 8)
 
-        If Not IsNumeric(J001435.Text) Then
+        If Not Decimal.TryParse(J001435.Text, Nothing) Then
             J001435.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2261,7 +2261,7 @@ Partial Public Class J07011F画
         End If
         J001535.Text = StrConv(J001535.Text, 8)
 
-        If Not IsNumeric(J001535.Text) Then
+        If Not Decimal.TryParse(J001535.Text, Nothing) Then
             J001535.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2272,7 +2272,7 @@ Partial Public Class J07011F画
         End If
         J001136.Text = StrConv(J001136.Text, 8)
 
-        If Not IsNumeric(J001136.Text) Then
+        If Not Decimal.TryParse(J001136.Text, Nothing) Then
             J001136.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2283,7 +2283,7 @@ Partial Public Class J07011F画
         End If
         J001236.Text = StrConv(J001236.Text, 8)
 
-        If Not IsNumeric(J001236.Text) Then
+        If Not Decimal.TryParse(J001236.Text, Nothing) Then
             J001236.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2294,7 +2294,7 @@ Partial Public Class J07011F画
         End If
         J001436.Text = StrConv(J001436.Text, 8)
 
-        If Not IsNumeric(J001436.Text) Then
+        If Not Decimal.TryParse(J001436.Text, Nothing) Then
             J001436.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2305,7 +2305,7 @@ Partial Public Class J07011F画
         End If
         J001536.Text = StrConv(J001536.Text, 8)
 
-        If Not IsNumeric(J001536.Text) Then
+        If Not Decimal.TryParse(J001536.Text, Nothing) Then
             J001536.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2316,7 +2316,7 @@ Partial Public Class J07011F画
         End If
         J001137.Text = StrConv(J001137.Text, 8)
 
-        If Not IsNumeric(J001137.Text) Then
+        If Not Decimal.TryParse(J001137.Text, Nothing) Then
             J001137.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2327,7 +2327,7 @@ Partial Public Class J07011F画
         End If
         J001237.Text = StrConv(J001237.Text, 8)
 
-        If Not IsNumeric(J001237.Text) Then
+        If Not Decimal.TryParse(J001237.Text, Nothing) Then
             J001237.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2338,7 +2338,7 @@ Partial Public Class J07011F画
         End If
         J001437.Text = StrConv(J001437.Text, 8)
 
-        If Not IsNumeric(J001437.Text) Then
+        If Not Decimal.TryParse(J001437.Text, Nothing) Then
             J001437.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2349,7 +2349,7 @@ Partial Public Class J07011F画
         End If
         J001537.Text = StrConv(J001537.Text, 8)
 
-        If Not IsNumeric(J001537.Text) Then
+        If Not Decimal.TryParse(J001537.Text, Nothing) Then
             J001537.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2360,7 +2360,7 @@ Partial Public Class J07011F画
         End If
         J001138.Text = StrConv(J001138.Text, 8)
 
-        If Not IsNumeric(J001138.Text) Then
+        If Not Decimal.TryParse(J001138.Text, Nothing) Then
             J001138.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2371,7 +2371,7 @@ Partial Public Class J07011F画
         End If
         J001238.Text = StrConv(J001238.Text, 8)
 
-        If Not IsNumeric(J001238.Text) Then
+        If Not Decimal.TryParse(J001238.Text, Nothing) Then
             J001238.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2382,7 +2382,7 @@ Partial Public Class J07011F画
         End If
         J001438.Text = StrConv(J001438.Text, 8)
 
-        If Not IsNumeric(J001438.Text) Then
+        If Not Decimal.TryParse(J001438.Text, Nothing) Then
             J001438.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2393,7 +2393,7 @@ Partial Public Class J07011F画
         End If
         J001538.Text = StrConv(J001538.Text, 8)
 
-        If Not IsNumeric(J001538.Text) Then
+        If Not Decimal.TryParse(J001538.Text, Nothing) Then
             J001538.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2404,7 +2404,7 @@ Partial Public Class J07011F画
         End If
         J001139.Text = StrConv(J001139.Text, 8)
 
-        If Not IsNumeric(J001139.Text) Then
+        If Not Decimal.TryParse(J001139.Text, Nothing) Then
             J001139.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2415,7 +2415,7 @@ Partial Public Class J07011F画
         End If
         J001239.Text = StrConv(J001239.Text, 8)
 
-        If Not IsNumeric(J001239.Text) Then
+        If Not Decimal.TryParse(J001239.Text, Nothing) Then
             J001239.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2426,7 +2426,7 @@ Partial Public Class J07011F画
         End If
         J001439.Text = StrConv(J001439.Text, 8)
 
-        If Not IsNumeric(J001439.Text) Then
+        If Not Decimal.TryParse(J001439.Text, Nothing) Then
             J001439.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2437,7 +2437,7 @@ Partial Public Class J07011F画
         End If
         J001539.Text = StrConv(J001539.Text, 8)
 
-        If Not IsNumeric(J001539.Text) Then
+        If Not Decimal.TryParse(J001539.Text, Nothing) Then
             J001539.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2448,7 +2448,7 @@ Partial Public Class J07011F画
         End If
         J001140.Text = StrConv(J001140.Text, 8)
 
-        If Not IsNumeric(J001140.Text) Then
+        If Not Decimal.TryParse(J001140.Text, Nothing) Then
             J001140.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2459,7 +2459,7 @@ Partial Public Class J07011F画
         End If
         J001240.Text = StrConv(J001240.Text, 8)
 
-        If Not IsNumeric(J001240.Text) Then
+        If Not Decimal.TryParse(J001240.Text, Nothing) Then
             J001240.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2470,7 +2470,7 @@ Partial Public Class J07011F画
         End If
         J001440.Text = StrConv(J001440.Text, 8)
 
-        If Not IsNumeric(J001440.Text) Then
+        If Not Decimal.TryParse(J001440.Text, Nothing) Then
             J001440.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2481,7 +2481,7 @@ Partial Public Class J07011F画
         End If
         J001540.Text = StrConv(J001540.Text, 8)
 
-        If Not IsNumeric(J001540.Text) Then
+        If Not Decimal.TryParse(J001540.Text, Nothing) Then
             J001540.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2492,7 +2492,7 @@ Partial Public Class J07011F画
         End If
         J001141.Text = StrConv(J001141.Text, 8)
 
-        If Not IsNumeric(J001141.Text) Then
+        If Not Decimal.TryParse(J001141.Text, Nothing) Then
             J001141.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2503,7 +2503,7 @@ Partial Public Class J07011F画
         End If
         J001241.Text = StrConv(J001241.Text, 8)
 
-        If Not IsNumeric(J001241.Text) Then
+        If Not Decimal.TryParse(J001241.Text, Nothing) Then
             J001241.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2514,7 +2514,7 @@ Partial Public Class J07011F画
         End If
         J001441.Text = StrConv(J001441.Text, 8)
 
-        If Not IsNumeric(J001441.Text) Then
+        If Not Decimal.TryParse(J001441.Text, Nothing) Then
             J001441.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2525,7 +2525,7 @@ Partial Public Class J07011F画
         End If
         J001541.Text = StrConv(J001541.Text, 8)
 
-        If Not IsNumeric(J001541.Text) Then
+        If Not Decimal.TryParse(J001541.Text, Nothing) Then
             J001541.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2536,7 +2536,7 @@ Partial Public Class J07011F画
         End If
         J001142.Text = StrConv(J001142.Text, 8)
 
-        If Not IsNumeric(J001142.Text) Then
+        If Not Decimal.TryParse(J001142.Text, Nothing) Then
             J001142.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2547,7 +2547,7 @@ Partial Public Class J07011F画
         End If
         J001242.Text = StrConv(J001242.Text, 8)
 
-        If Not IsNumeric(J001242.Text) Then
+        If Not Decimal.TryParse(J001242.Text, Nothing) Then
             J001242.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2558,7 +2558,7 @@ Partial Public Class J07011F画
         End If
         J001442.Text = StrConv(J001442.Text, 8)
 
-        If Not IsNumeric(J001442.Text) Then
+        If Not Decimal.TryParse(J001442.Text, Nothing) Then
             J001442.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2569,7 +2569,7 @@ Partial Public Class J07011F画
         End If
         J001542.Text = StrConv(J001542.Text, 8)
 
-        If Not IsNumeric(J001542.Text) Then
+        If Not Decimal.TryParse(J001542.Text, Nothing) Then
             J001542.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2580,7 +2580,7 @@ Partial Public Class J07011F画
         End If
         J001143.Text = StrConv(J001143.Text, 8)
 
-        If Not IsNumeric(J001143.Text) Then
+        If Not Decimal.TryParse(J001143.Text, Nothing) Then
             J001143.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2591,7 +2591,7 @@ Partial Public Class J07011F画
         End If
         J001243.Text = StrConv(J001243.Text, 8)
 
-        If Not IsNumeric(J001243.Text) Then
+        If Not Decimal.TryParse(J001243.Text, Nothing) Then
             J001243.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2602,7 +2602,7 @@ Partial Public Class J07011F画
         End If
         J001443.Text = StrConv(J001443.Text, 8)
 
-        If Not IsNumeric(J001443.Text) Then
+        If Not Decimal.TryParse(J001443.Text, Nothing) Then
             J001443.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2613,7 +2613,7 @@ Partial Public Class J07011F画
         End If
         J001543.Text = StrConv(J001543.Text, 8)
 
-        If Not IsNumeric(J001543.Text) Then
+        If Not Decimal.TryParse(J001543.Text, Nothing) Then
             J001543.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2624,7 +2624,7 @@ Partial Public Class J07011F画
         End If
         J001144.Text = StrConv(J001144.Text, 8)
 
-        If Not IsNumeric(J001144.Text) Then
+        If Not Decimal.TryParse(J001144.Text, Nothing) Then
             J001144.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2635,7 +2635,7 @@ Partial Public Class J07011F画
         End If
         J001244.Text = StrConv(J001244.Text, 8)
 
-        If Not IsNumeric(J001244.Text) Then
+        If Not Decimal.TryParse(J001244.Text, Nothing) Then
             J001244.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2646,7 +2646,7 @@ Partial Public Class J07011F画
         End If
         J001444.Text = StrConv(J001444.Text, 8)
 
-        If Not IsNumeric(J001444.Text) Then
+        If Not Decimal.TryParse(J001444.Text, Nothing) Then
             J001444.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2657,7 +2657,7 @@ Partial Public Class J07011F画
         End If
         J001544.Text = StrConv(J001544.Text, 8)
 
-        If Not IsNumeric(J001544.Text) Then
+        If Not Decimal.TryParse(J001544.Text, Nothing) Then
             J001544.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2668,7 +2668,7 @@ Partial Public Class J07011F画
         End If
         J001145.Text = StrConv(J001145.Text, 8)
 
-        If Not IsNumeric(J001145.Text) Then
+        If Not Decimal.TryParse(J001145.Text, Nothing) Then
             J001145.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2679,7 +2679,7 @@ Partial Public Class J07011F画
         End If
         J001245.Text = StrConv(J001245.Text, 8)
 
-        If Not IsNumeric(J001245.Text) Then
+        If Not Decimal.TryParse(J001245.Text, Nothing) Then
             J001245.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2690,7 +2690,7 @@ Partial Public Class J07011F画
         End If
         J001445.Text = StrConv(J001445.Text, 8)
 
-        If Not IsNumeric(J001445.Text) Then
+        If Not Decimal.TryParse(J001445.Text, Nothing) Then
             J001445.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2701,7 +2701,7 @@ Partial Public Class J07011F画
         End If
         J001545.Text = StrConv(J001545.Text, 8)
 
-        If Not IsNumeric(J001545.Text) Then
+        If Not Decimal.TryParse(J001545.Text, Nothing) Then
             J001545.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2712,7 +2712,7 @@ Partial Public Class J07011F画
         End If
         J001146.Text = StrConv(J001146.Text, 8)
 
-        If Not IsNumeric(J001146.Text) Then
+        If Not Decimal.TryParse(J001146.Text, Nothing) Then
             J001146.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2723,7 +2723,7 @@ Partial Public Class J07011F画
         End If
         J001246.Text = StrConv(J001246.Text, 8)
 
-        If Not IsNumeric(J001246.Text) Then
+        If Not Decimal.TryParse(J001246.Text, Nothing) Then
             J001246.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2734,7 +2734,7 @@ Partial Public Class J07011F画
         End If
         J001446.Text = StrConv(J001446.Text, 8)
 
-        If Not IsNumeric(J001446.Text) Then
+        If Not Decimal.TryParse(J001446.Text, Nothing) Then
             J001446.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2745,7 +2745,7 @@ Partial Public Class J07011F画
         End If
         J001546.Text = StrConv(J001546.Text, 8)
 
-        If Not IsNumeric(J001546.Text) Then
+        If Not Decimal.TryParse(J001546.Text, Nothing) Then
             J001546.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2756,7 +2756,7 @@ Partial Public Class J07011F画
         End If
         J001147.Text = StrConv(J001147.Text, 8)
 
-        If Not IsNumeric(J001147.Text) Then
+        If Not Decimal.TryParse(J001147.Text, Nothing) Then
             J001147.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2767,7 +2767,7 @@ Partial Public Class J07011F画
         End If
         J001247.Text = StrConv(J001247.Text, 8)
 
-        If Not IsNumeric(J001247.Text) Then
+        If Not Decimal.TryParse(J001247.Text, Nothing) Then
             J001247.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2778,7 +2778,7 @@ Partial Public Class J07011F画
         End If
         J001447.Text = StrConv(J001447.Text, 8)
 
-        If Not IsNumeric(J001447.Text) Then
+        If Not Decimal.TryParse(J001447.Text, Nothing) Then
             J001447.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2789,7 +2789,7 @@ Partial Public Class J07011F画
         End If
         J001547.Text = StrConv(J001547.Text, 8)
 
-        If Not IsNumeric(J001547.Text) Then
+        If Not Decimal.TryParse(J001547.Text, Nothing) Then
             J001547.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2800,7 +2800,7 @@ Partial Public Class J07011F画
         End If
         J001148.Text = StrConv(J001148.Text, 8)
 
-        If Not IsNumeric(J001148.Text) Then
+        If Not Decimal.TryParse(J001148.Text, Nothing) Then
             J001148.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2811,7 +2811,7 @@ Partial Public Class J07011F画
         End If
         J001248.Text = StrConv(J001248.Text, 8)
 
-        If Not IsNumeric(J001248.Text) Then
+        If Not Decimal.TryParse(J001248.Text, Nothing) Then
             J001248.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2822,7 +2822,7 @@ Partial Public Class J07011F画
         End If
         J001448.Text = StrConv(J001448.Text, 8)
 
-        If Not IsNumeric(J001448.Text) Then
+        If Not Decimal.TryParse(J001448.Text, Nothing) Then
             J001448.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2833,7 +2833,7 @@ Partial Public Class J07011F画
         End If
         J001548.Text = StrConv(J001548.Text, 8)
 
-        If Not IsNumeric(J001548.Text) Then
+        If Not Decimal.TryParse(J001548.Text, Nothing) Then
             J001548.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2844,7 +2844,7 @@ Partial Public Class J07011F画
         End If
         J001149.Text = StrConv(J001149.Text, 8)
 
-        If Not IsNumeric(J001149.Text) Then
+        If Not Decimal.TryParse(J001149.Text, Nothing) Then
             J001149.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2855,7 +2855,7 @@ Partial Public Class J07011F画
         End If
         J001249.Text = StrConv(J001249.Text, 8)
 
-        If Not IsNumeric(J001249.Text) Then
+        If Not Decimal.TryParse(J001249.Text, Nothing) Then
             J001249.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2866,7 +2866,7 @@ Partial Public Class J07011F画
         End If
         J001449.Text = StrConv(J001449.Text, 8)
 
-        If Not IsNumeric(J001449.Text) Then
+        If Not Decimal.TryParse(J001449.Text, Nothing) Then
             J001449.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2877,7 +2877,7 @@ Partial Public Class J07011F画
         End If
         J001549.Text = StrConv(J001549.Text, 8)
 
-        If Not IsNumeric(J001549.Text) Then
+        If Not Decimal.TryParse(J001549.Text, Nothing) Then
             J001549.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2888,7 +2888,7 @@ Partial Public Class J07011F画
         End If
         J001150.Text = StrConv(J001150.Text, 8)
 
-        If Not IsNumeric(J001150.Text) Then
+        If Not Decimal.TryParse(J001150.Text, Nothing) Then
             J001150.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2899,7 +2899,7 @@ Partial Public Class J07011F画
         End If
         J001250.Text = StrConv(J001250.Text, 8)
 
-        If Not IsNumeric(J001250.Text) Then
+        If Not Decimal.TryParse(J001250.Text, Nothing) Then
             J001250.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2910,7 +2910,7 @@ Partial Public Class J07011F画
         End If
         J001450.Text = StrConv(J001450.Text, 8)
 
-        If Not IsNumeric(J001450.Text) Then
+        If Not Decimal.TryParse(J001450.Text, Nothing) Then
             J001450.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2921,7 +2921,7 @@ Partial Public Class J07011F画
         End If
         J001550.Text = StrConv(J001550.Text, 8)
 
-        If Not IsNumeric(J001550.Text) Then
+        If Not Decimal.TryParse(J001550.Text, Nothing) Then
             J001550.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2932,7 +2932,7 @@ Partial Public Class J07011F画
         End If
         J001151.Text = StrConv(J001151.Text, 8)
 
-        If Not IsNumeric(J001151.Text) Then
+        If Not Decimal.TryParse(J001151.Text, Nothing) Then
             J001151.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2943,7 +2943,7 @@ Partial Public Class J07011F画
         End If
         J001251.Text = StrConv(J001251.Text, 8)
 
-        If Not IsNumeric(J001251.Text) Then
+        If Not Decimal.TryParse(J001251.Text, Nothing) Then
             J001251.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2954,7 +2954,7 @@ Partial Public Class J07011F画
         End If
         J001451.Text = StrConv(J001451.Text, 8)
 
-        If Not IsNumeric(J001451.Text) Then
+        If Not Decimal.TryParse(J001451.Text, Nothing) Then
             J001451.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2965,7 +2965,7 @@ Partial Public Class J07011F画
         End If
         J001551.Text = StrConv(J001551.Text, 8)
 
-        If Not IsNumeric(J001551.Text) Then
+        If Not Decimal.TryParse(J001551.Text, Nothing) Then
             J001551.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2976,7 +2976,7 @@ Partial Public Class J07011F画
         End If
         J001152.Text = StrConv(J001152.Text, 8)
 
-        If Not IsNumeric(J001152.Text) Then
+        If Not Decimal.TryParse(J001152.Text, Nothing) Then
             J001152.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2987,7 +2987,7 @@ Partial Public Class J07011F画
         End If
         J001252.Text = StrConv(J001252.Text, 8)
 
-        If Not IsNumeric(J001252.Text) Then
+        If Not Decimal.TryParse(J001252.Text, Nothing) Then
             J001252.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -2998,7 +2998,7 @@ Partial Public Class J07011F画
         End If
         J001452.Text = StrConv(J001452.Text, 8)
 
-        If Not IsNumeric(J001452.Text) Then
+        If Not Decimal.TryParse(J001452.Text, Nothing) Then
             J001452.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -3009,7 +3009,7 @@ Partial Public Class J07011F画
         End If
         J001552.Text = StrConv(J001552.Text, 8)
 
-        If Not IsNumeric(J001552.Text) Then
+        If Not Decimal.TryParse(J001552.Text, Nothing) Then
             J001552.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -3020,7 +3020,7 @@ Partial Public Class J07011F画
         End If
         J001153.Text = StrConv(J001153.Text, 8)
 
-        If Not IsNumeric(J001153.Text) Then
+        If Not Decimal.TryParse(J001153.Text, Nothing) Then
             J001153.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -3031,7 +3031,7 @@ Partial Public Class J07011F画
         End If
         J001253.Text = StrConv(J001253.Text, 8)
 
-        If Not IsNumeric(J001253.Text) Then
+        If Not Decimal.TryParse(J001253.Text, Nothing) Then
             J001253.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -3042,7 +3042,7 @@ Partial Public Class J07011F画
         End If
         J001453.Text = StrConv(J001453.Text, 8)
 
-        If Not IsNumeric(J001453.Text) Then
+        If Not Decimal.TryParse(J001453.Text, Nothing) Then
             J001453.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -3053,7 +3053,7 @@ Partial Public Class J07011F画
         End If
         J001553.Text = StrConv(J001553.Text, 8)
 
-        If Not IsNumeric(J001553.Text) Then
+        If Not Decimal.TryParse(J001553.Text, Nothing) Then
             J001553.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -3064,7 +3064,7 @@ Partial Public Class J07011F画
         End If
         J001154.Text = StrConv(J001154.Text, 8)
 
-        If Not IsNumeric(J001154.Text) Then
+        If Not Decimal.TryParse(J001154.Text, Nothing) Then
             J001154.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -3075,7 +3075,7 @@ Partial Public Class J07011F画
         End If
         J001254.Text = StrConv(J001254.Text, 8)
 
-        If Not IsNumeric(J001254.Text) Then
+        If Not Decimal.TryParse(J001254.Text, Nothing) Then
             J001254.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -3086,7 +3086,7 @@ Partial Public Class J07011F画
         End If
         J001454.Text = StrConv(J001454.Text, 8)
 
-        If Not IsNumeric(J001454.Text) Then
+        If Not Decimal.TryParse(J001454.Text, Nothing) Then
             J001454.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -3097,7 +3097,7 @@ Partial Public Class J07011F画
         End If
         J001554.Text = StrConv(J001554.Text, 8)
 
-        If Not IsNumeric(J001554.Text) Then
+        If Not Decimal.TryParse(J001554.Text, Nothing) Then
             J001554.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -3108,7 +3108,7 @@ Partial Public Class J07011F画
         End If
         J001155.Text = StrConv(J001155.Text, 8)
 
-        If Not IsNumeric(J001155.Text) Then
+        If Not Decimal.TryParse(J001155.Text, Nothing) Then
             J001155.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -3119,7 +3119,7 @@ Partial Public Class J07011F画
         End If
         J001255.Text = StrConv(J001255.Text, 8)
 
-        If Not IsNumeric(J001255.Text) Then
+        If Not Decimal.TryParse(J001255.Text, Nothing) Then
             J001255.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -3130,7 +3130,7 @@ Partial Public Class J07011F画
         End If
         J001455.Text = StrConv(J001455.Text, 8)
 
-        If Not IsNumeric(J001455.Text) Then
+        If Not Decimal.TryParse(J001455.Text, Nothing) Then
             J001455.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -3141,7 +3141,7 @@ Partial Public Class J07011F画
         End If
         J001555.Text = StrConv(J001555.Text, 8)
 
-        If Not IsNumeric(J001555.Text) Then
+        If Not Decimal.TryParse(J001555.Text, Nothing) Then
             J001555.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -3152,7 +3152,7 @@ Partial Public Class J07011F画
         End If
         J001156.Text = StrConv(J001156.Text, 8)
 
-        If Not IsNumeric(J001156.Text) Then
+        If Not Decimal.TryParse(J001156.Text, Nothing) Then
             J001156.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -3163,7 +3163,7 @@ Partial Public Class J07011F画
         End If
         J001256.Text = StrConv(J001256.Text, 8)
 
-        If Not IsNumeric(J001256.Text) Then
+        If Not Decimal.TryParse(J001256.Text, Nothing) Then
             J001256.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -3174,7 +3174,7 @@ Partial Public Class J07011F画
         End If
         J001456.Text = StrConv(J001456.Text, 8)
 
-        If Not IsNumeric(J001456.Text) Then
+        If Not Decimal.TryParse(J001456.Text, Nothing) Then
             J001456.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -3185,7 +3185,7 @@ Partial Public Class J07011F画
         End If
         J001556.Text = StrConv(J001556.Text, 8)
 
-        If Not IsNumeric(J001556.Text) Then
+        If Not Decimal.TryParse(J001556.Text, Nothing) Then
             J001556.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -3196,7 +3196,7 @@ Partial Public Class J07011F画
         End If
         J001157.Text = StrConv(J001157.Text, 8)
 
-        If Not IsNumeric(J001157.Text) Then
+        If Not Decimal.TryParse(J001157.Text, Nothing) Then
             J001157.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -3207,7 +3207,7 @@ Partial Public Class J07011F画
         End If
         J001257.Text = StrConv(J001257.Text, 8)
 
-        If Not IsNumeric(J001257.Text) Then
+        If Not Decimal.TryParse(J001257.Text, Nothing) Then
             J001257.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -3218,7 +3218,7 @@ Partial Public Class J07011F画
         End If
         J001457.Text = StrConv(J001457.Text, 8)
 
-        If Not IsNumeric(J001457.Text) Then
+        If Not Decimal.TryParse(J001457.Text, Nothing) Then
             J001457.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -3229,7 +3229,7 @@ Partial Public Class J07011F画
         End If
         J001557.Text = StrConv(J001557.Text, 8)
 
-        If Not IsNumeric(J001557.Text) Then
+        If Not Decimal.TryParse(J001557.Text, Nothing) Then
             J001557.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -3240,7 +3240,7 @@ Partial Public Class J07011F画
         End If
         J001158.Text = StrConv(J001158.Text, 8)
 
-        If Not IsNumeric(J001158.Text) Then
+        If Not Decimal.TryParse(J001158.Text, Nothing) Then
             J001158.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -3251,7 +3251,7 @@ Partial Public Class J07011F画
         End If
         J001258.Text = StrConv(J001258.Text, 8)
 
-        If Not IsNumeric(J001258.Text) Then
+        If Not Decimal.TryParse(J001258.Text, Nothing) Then
             J001258.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -3262,7 +3262,7 @@ Partial Public Class J07011F画
         End If
         J001458.Text = StrConv(J001458.Text, 8)
 
-        If Not IsNumeric(J001458.Text) Then
+        If Not Decimal.TryParse(J001458.Text, Nothing) Then
             J001458.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -3273,7 +3273,7 @@ Partial Public Class J07011F画
         End If
         J001558.Text = StrConv(J001558.Text, 8)
 
-        If Not IsNumeric(J001558.Text) Then
+        If Not Decimal.TryParse(J001558.Text, Nothing) Then
             J001558.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -3284,7 +3284,7 @@ Partial Public Class J07011F画
         End If
         J001159.Text = StrConv(J001159.Text, 8)
 
-        If Not IsNumeric(J001159.Text) Then
+        If Not Decimal.TryParse(J001159.Text, Nothing) Then
             J001159.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -3295,7 +3295,7 @@ Partial Public Class J07011F画
         End If
         J001259.Text = StrConv(J001259.Text, 8)
 
-        If Not IsNumeric(J001259.Text) Then
+        If Not Decimal.TryParse(J001259.Text, Nothing) Then
             J001259.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -3306,7 +3306,7 @@ Partial Public Class J07011F画
         End If
         J001459.Text = StrConv(J001459.Text, 8)
 
-        If Not IsNumeric(J001459.Text) Then
+        If Not Decimal.TryParse(J001459.Text, Nothing) Then
             J001459.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -3317,7 +3317,7 @@ Partial Public Class J07011F画
         End If
         J001559.Text = StrConv(J001559.Text, 8)
 
-        If Not IsNumeric(J001559.Text) Then
+        If Not Decimal.TryParse(J001559.Text, Nothing) Then
             J001559.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -3328,7 +3328,7 @@ Partial Public Class J07011F画
         End If
         J001160.Text = StrConv(J001160.Text, 8)
 
-        If Not IsNumeric(J001160.Text) Then
+        If Not Decimal.TryParse(J001160.Text, Nothing) Then
             J001160.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -3339,7 +3339,7 @@ Partial Public Class J07011F画
         End If
         J001260.Text = StrConv(J001260.Text, 8)
 
-        If Not IsNumeric(J001260.Text) Then
+        If Not Decimal.TryParse(J001260.Text, Nothing) Then
             J001260.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -3350,7 +3350,7 @@ Partial Public Class J07011F画
         End If
         J001460.Text = StrConv(J001460.Text, 8)
 
-        If Not IsNumeric(J001460.Text) Then
+        If Not Decimal.TryParse(J001460.Text, Nothing) Then
             J001460.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True
@@ -3363,7 +3363,7 @@ Partial Public Class J07011F画
         ' screen passed.
         J001560.Text = StrConv(J001560.Text, 8)
 
-        If Not IsNumeric(J001560.Text) Then
+        If Not Decimal.TryParse(J001560.Text, Nothing) Then
             J001560.Text = 0
             If bFirstErr = False Then
                 bFirstErr = True

@@ -25,16 +25,16 @@ Partial Public Class J07011画
         ' focus.
         Dim oError_Object As TextBox = Nothing              'エラーオブジェクト
 
-        ' Full-width digits, signs and commas are converted to half-width first, so IsNumeric and
+        ' Full-width digits, signs and commas are converted to half-width first, so Decimal.TryParse and
         ' Decimal.Parse see ordinary characters. The converted text is written back to the field
         ' even when the value then proves invalid.
         J0011.Text = StrConv(J0011.Text, VbStrConv.Narrow, 0)
 
-        ' An empty field fails IsNumeric, so it is treated like any other invalid entry and reset
+        ' An empty field fails Decimal.TryParse, so it is treated like any other invalid entry and reset
         ' to 0. Text already formatted by an earlier pass, such as "1,234", still passes.
         ' Decimal.Parse accepts group separators, so running the check again leaves valid values
         ' as they are.
-        If Not (IsNumeric(J0011.Text)) Then
+        If Not (Decimal.TryParse(J0011.Text, Nothing)) Then
             ' The Integer 0 is stored as the string "0". That matches what the format gives for a
             ' valid zero, so a reset field looks the same as a zero the user entered.
             J0011.Text = 0
@@ -61,7 +61,7 @@ Partial Public Class J07011画
         ' it needs its own block here to be checked at all.
         J0012.Text = StrConv(J0012.Text, VbStrConv.Narrow, 0)
 
-        If Not (IsNumeric(J0012.Text)) Then
+        If Not (Decimal.TryParse(J0012.Text, Nothing)) Then
             J0012.Text = 0
             'エラーフラグがFalseであれば
             If iJFlag = False Then
@@ -75,7 +75,7 @@ Partial Public Class J07011画
 
         J0014.Text = StrConv(J0014.Text, VbStrConv.Narrow, 0)
 
-        If Not (IsNumeric(J0014.Text)) Then
+        If Not (Decimal.TryParse(J0014.Text, Nothing)) Then
             J0014.Text = 0
             'エラーフラグがFalseであれば
             If iJFlag = False Then
@@ -89,7 +89,7 @@ Partial Public Class J07011画
 
         J0015.Text = StrConv(J0015.Text, VbStrConv.Narrow, 0)
 
-        If Not (IsNumeric(J0015.Text)) Then
+        If Not (Decimal.TryParse(J0015.Text, Nothing)) Then
             J0015.Text = 0
             'エラーフラグがFalseであれば
             If iJFlag = False Then
@@ -103,7 +103,7 @@ Partial Public Class J07011画
 
         J0016.Text = StrConv(J0016.Text, VbStrConv.Narrow, 0)
 
-        If Not (IsNumeric(J0016.Text)) Then
+        If Not (Decimal.TryParse(J0016.Text, Nothing)) Then
             J0016.Text = 0
             'エラーフラグがFalseであれば
             If iJFlag = False Then
@@ -117,7 +117,7 @@ Partial Public Class J07011画
 
         J0017.Text = StrConv(J0017.Text, VbStrConv.Narrow, 0)
 
-        If Not (IsNumeric(J0017.Text)) Then
+        If Not (Decimal.TryParse(J0017.Text, Nothing)) Then
             J0017.Text = 0
             'エラーフラグがFalseであれば
             If iJFlag = False Then
@@ -131,7 +131,7 @@ Partial Public Class J07011画
 
         J0031.Text = StrConv(J0031.Text, VbStrConv.Narrow, 0)
 
-        If Not (IsNumeric(J0031.Text)) Then
+        If Not (Decimal.TryParse(J0031.Text, Nothing)) Then
             J0031.Text = 0
             'エラーフラグがFalseであれば
             If iJFlag = False Then
@@ -145,7 +145,7 @@ Partial Public Class J07011画
 
         J0032.Text = StrConv(J0032.Text, VbStrConv.Narrow, 0)
 
-        If Not (IsNumeric(J0032.Text)) Then
+        If Not (Decimal.TryParse(J0032.Text, Nothing)) Then
             J0032.Text = 0
             'エラーフラグがFalseであれば
             If iJFlag = False Then
@@ -159,7 +159,7 @@ Partial Public Class J07011画
 
         J0034.Text = StrConv(J0034.Text, VbStrConv.Narrow, 0)
 
-        If Not (IsNumeric(J0034.Text)) Then
+        If Not (Decimal.TryParse(J0034.Text, Nothing)) Then
             J0034.Text = 0
             'エラーフラグがFalseであれば
             If iJFlag = False Then
@@ -173,7 +173,7 @@ Partial Public Class J07011画
 
         J0035.Text = StrConv(J0035.Text, VbStrConv.Narrow, 0)
 
-        If Not (IsNumeric(J0035.Text)) Then
+        If Not (Decimal.TryParse(J0035.Text, Nothing)) Then
             J0035.Text = 0
             'エラーフラグがFalseであれば
             If iJFlag = False Then
@@ -187,7 +187,7 @@ Partial Public Class J07011画
 
         J0036.Text = StrConv(J0036.Text, VbStrConv.Narrow, 0)
 
-        If Not (IsNumeric(J0036.Text)) Then
+        If Not (Decimal.TryParse(J0036.Text, Nothing)) Then
             J0036.Text = 0
             'エラーフラグがFalseであれば
             If iJFlag = False Then
@@ -201,7 +201,7 @@ Partial Public Class J07011画
 
         J0037.Text = StrConv(J0037.Text, VbStrConv.Narrow, 0)
 
-        If Not (IsNumeric(J0037.Text)) Then
+        If Not (Decimal.TryParse(J0037.Text, Nothing)) Then
             J0037.Text = 0
             'エラーフラグがFalseであれば
             If iJFlag = False Then
@@ -215,7 +215,7 @@ Partial Public Class J07011画
 
         J0051.Text = StrConv(J0051.Text, VbStrConv.Narrow, 0)
 
-        If Not (IsNumeric(J0051.Text)) Then
+        If Not (Decimal.TryParse(J0051.Text, Nothing)) Then
             J0051.Text = 0
             'エラーフラグがFalseであれば
             If iJFlag = False Then
@@ -229,7 +229,7 @@ Partial Public Class J07011画
 
         J0052.Text = StrConv(J0052.Text, VbStrConv.Narrow, 0)
 
-        If Not (IsNumeric(J0052.Text)) Then
+        If Not (Decimal.TryParse(J0052.Text, Nothing)) Then
             J0052.Text = 0
             'エラーフラグがFalseであれば
             If iJFlag = False Then
@@ -243,7 +243,7 @@ Partial Public Class J07011画
 
         J0054.Text = StrConv(J0054.Text, VbStrConv.Narrow, 0)
 
-        If Not (IsNumeric(J0054.Text)) Then
+        If Not (Decimal.TryParse(J0054.Text, Nothing)) Then
             J0054.Text = 0
             'エラーフラグがFalseであれば
             If iJFlag = False Then
@@ -257,7 +257,7 @@ Partial Public Class J07011画
 
         J0055.Text = StrConv(J0055.Text, VbStrConv.Narrow, 0)
 
-        If Not (IsNumeric(J0055.Text)) Then
+        If Not (Decimal.TryParse(J0055.Text, Nothing)) Then
             J0055.Text = 0
             'エラーフラグがFalseであれば
             If iJFlag = False Then
@@ -271,7 +271,7 @@ Partial Public Class J07011画
 
         J0056.Text = StrConv(J0056.Text, VbStrConv.Narrow, 0)
 
-        If Not (IsNumeric(J0056.Text)) Then
+        If Not (Decimal.TryParse(J0056.Text, Nothing)) Then
             J0056.Text = 0
             'エラーフラグがFalseであれば
             If iJFlag = False Then
@@ -285,7 +285,7 @@ Partial Public Class J07011画
 
         J0057.Text = StrConv(J0057.Text, VbStrConv.Narrow, 0)
 
-        If Not (IsNumeric(J0057.Text)) Then
+        If Not (Decimal.TryParse(J0057.Text, Nothing)) Then
             J0057.Text = 0
             'エラーフラグがFalseであれば
             If iJFlag = False Then
@@ -299,7 +299,7 @@ Partial Public Class J07011画
 
         J0071.Text = StrConv(J0071.Text, VbStrConv.Narrow, 0)
 
-        If Not (IsNumeric(J0071.Text)) Then
+        If Not (Decimal.TryParse(J0071.Text, Nothing)) Then
             J0071.Text = 0
             'エラーフラグがFalseであれば
             If iJFlag = False Then
@@ -313,7 +313,7 @@ Partial Public Class J07011画
 
         J0072.Text = StrConv(J0072.Text, VbStrConv.Narrow, 0)
 
-        If Not (IsNumeric(J0072.Text)) Then
+        If Not (Decimal.TryParse(J0072.Text, Nothing)) Then
             J0072.Text = 0
             'エラーフラグがFalseであれば
             If iJFlag = False Then
@@ -327,7 +327,7 @@ Partial Public Class J07011画
 
         J0075.Text = StrConv(J0075.Text, VbStrConv.Narrow, 0)
 
-        If Not (IsNumeric(J0075.Text)) Then
+        If Not (Decimal.TryParse(J0075.Text, Nothing)) Then
             J0075.Text = 0
             'エラーフラグがFalseであれば
             If iJFlag = False Then
@@ -341,7 +341,7 @@ Partial Public Class J07011画
 
         J0076.Text = StrConv(J0076.Text, VbStrConv.Narrow, 0)
 
-        If Not (IsNumeric(J0076.Text)) Then
+        If Not (Decimal.TryParse(J0076.Text, Nothing)) Then
             J0076.Text = 0
             'エラーフラグがFalseであれば
             If iJFlag = False Then
@@ -355,7 +355,7 @@ Partial Public Class J07011画
 
         J0091.Text = StrConv(J0091.Text, VbStrConv.Narrow, 0)
 
-        If Not (IsNumeric(J0091.Text)) Then
+        If Not (Decimal.TryParse(J0091.Text, Nothing)) Then
             J0091.Text = 0
             'エラーフラグがFalseであれば
             If iJFlag = False Then
@@ -369,7 +369,7 @@ Partial Public Class J07011画
 
         J0092.Text = StrConv(J0092.Text, VbStrConv.Narrow, 0)
 
-        If Not (IsNumeric(J0092.Text)) Then
+        If Not (Decimal.TryParse(J0092.Text, Nothing)) Then
             J0092.Text = 0
             'エラーフラグがFalseであれば
             If iJFlag = False Then
@@ -383,7 +383,7 @@ Partial Public Class J07011画
 
         J0095.Text = StrConv(J0095.Text, VbStrConv.Narrow, 0)
 
-        If Not (IsNumeric(J0095.Text)) Then
+        If Not (Decimal.TryParse(J0095.Text, Nothing)) Then
             J0095.Text = 0
             'エラーフラグがFalseであれば
             If iJFlag = False Then
@@ -397,7 +397,7 @@ Partial Public Class J07011画
 
         J0096.Text = StrConv(J0096.Text, VbStrConv.Narrow, 0)
 
-        If Not (IsNumeric(J0096.Text)) Then
+        If Not (Decimal.TryParse(J0096.Text, Nothing)) Then
             J0096.Text = 0
             'エラーフラグがFalseであれば
             If iJFlag = False Then
@@ -411,7 +411,7 @@ Partial Public Class J07011画
 
         J0111.Text = StrConv(J0111.Text, VbStrConv.Narrow, 0)
 
-        If Not (IsNumeric(J0111.Text)) Then
+        If Not (Decimal.TryParse(J0111.Text, Nothing)) Then
             J0111.Text = 0
             'エラーフラグがFalseであれば
             If iJFlag = False Then
@@ -425,7 +425,7 @@ Partial Public Class J07011画
 
         J0112.Text = StrConv(J0112.Text, VbStrConv.Narrow, 0)
 
-        If Not (IsNumeric(J0112.Text)) Then
+        If Not (Decimal.TryParse(J0112.Text, Nothing)) Then
             J0112.Text = 0
             'エラーフラグがFalseであれば
             If iJFlag = False Then
@@ -439,7 +439,7 @@ Partial Public Class J07011画
 
         J0115.Text = StrConv(J0115.Text, VbStrConv.Narrow, 0)
 
-        If Not (IsNumeric(J0115.Text)) Then
+        If Not (Decimal.TryParse(J0115.Text, Nothing)) Then
             J0115.Text = 0
             'エラーフラグがFalseであれば
             If iJFlag = False Then
@@ -453,7 +453,7 @@ Partial Public Class J07011画
 
         J0116.Text = StrConv(J0116.Text, VbStrConv.Narrow, 0)
 
-        If Not (IsNumeric(J0116.Text)) Then
+        If Not (Decimal.TryParse(J0116.Text, Nothing)) Then
             J0116.Text = 0
             'エラーフラグがFalseであれば
             If iJFlag = False Then
@@ -467,7 +467,7 @@ Partial Public Class J07011画
 
         J0131.Text = StrConv(J0131.Text, VbStrConv.Narrow, 0)
 
-        If Not (IsNumeric(J0131.Text)) Then
+        If Not (Decimal.TryParse(J0131.Text, Nothing)) Then
             J0131.Text = 0
             'エラーフラグがFalseであれば
             If iJFlag = False Then
@@ -481,7 +481,7 @@ Partial Public Class J07011画
 
         J0132.Text = StrConv(J0132.Text, VbStrConv.Narrow, 0)
 
-        If Not (IsNumeric(J0132.Text)) Then
+        If Not (Decimal.TryParse(J0132.Text, Nothing)) Then
             J0132.Text = 0
             'エラーフラグがFalseであれば
             If iJFlag = False Then
@@ -495,7 +495,7 @@ Partial Public Class J07011画
 
         J0134.Text = StrConv(J0134.Text, VbStrConv.Narrow, 0)
 
-        If Not (IsNumeric(J0134.Text)) Then
+        If Not (Decimal.TryParse(J0134.Text, Nothing)) Then
             J0134.Text = 0
             'エラーフラグがFalseであれば
             If iJFlag = False Then
@@ -509,7 +509,7 @@ Partial Public Class J07011画
 
         J0135.Text = StrConv(J0135.Text, VbStrConv.Narrow, 0)
 
-        If Not (IsNumeric(J0135.Text)) Then
+        If Not (Decimal.TryParse(J0135.Text, Nothing)) Then
             J0135.Text = 0
             'エラーフラグがFalseであれば
             If iJFlag = False Then
@@ -523,7 +523,7 @@ Partial Public Class J07011画
 
         J0136.Text = StrConv(J0136.Text, VbStrConv.Narrow, 0)
 
-        If Not (IsNumeric(J0136.Text)) Then
+        If Not (Decimal.TryParse(J0136.Text, Nothing)) Then
             J0136.Text = 0
             'エラーフラグがFalseであれば
             If iJFlag = False Then
@@ -537,7 +537,7 @@ Partial Public Class J07011画
 
         J0137.Text = StrConv(J0137.Text, VbStrConv.Narrow, 0)
 
-        If Not (IsNumeric(J0137.Text)) Then
+        If Not (Decimal.TryParse(J0137.Text, Nothing)) Then
             J0137.Text = 0
             'エラーフラグがFalseであれば
             If iJFlag = False Then
@@ -551,7 +551,7 @@ Partial Public Class J07011画
 
         J0141.Text = StrConv(J0141.Text, VbStrConv.Narrow, 0)
 
-        If Not (IsNumeric(J0141.Text)) Then
+        If Not (Decimal.TryParse(J0141.Text, Nothing)) Then
             J0141.Text = 0
             'エラーフラグがFalseであれば
             If iJFlag = False Then
@@ -565,7 +565,7 @@ Partial Public Class J07011画
 
         J0142.Text = StrConv(J0142.Text, VbStrConv.Narrow, 0)
 
-        If Not (IsNumeric(J0142.Text)) Then
+        If Not (Decimal.TryParse(J0142.Text, Nothing)) Then
             J0142.Text = 0
             'エラーフラグがFalseであれば
             If iJFlag = False Then
@@ -579,7 +579,7 @@ Partial Public Class J07011画
 
         J0144.Text = StrConv(J0144.Text, VbStrConv.Narrow, 0)
 
-        If Not (IsNumeric(J0144.Text)) Then
+        If Not (Decimal.TryParse(J0144.Text, Nothing)) Then
             J0144.Text = 0
             'エラーフラグがFalseであれば
             If iJFlag = False Then
@@ -593,7 +593,7 @@ Partial Public Class J07011画
 
         J0145.Text = StrConv(J0145.Text, VbStrConv.Narrow, 0)
 
-        If Not (IsNumeric(J0145.Text)) Then
+        If Not (Decimal.TryParse(J0145.Text, Nothing)) Then
             J0145.Text = 0
             'エラーフラグがFalseであれば
             If iJFlag = False Then
@@ -607,7 +607,7 @@ Partial Public Class J07011画
 
         J0146.Text = StrConv(J0146.Text, VbStrConv.Narrow, 0)
 
-        If Not (IsNumeric(J0146.Text)) Then
+        If Not (Decimal.TryParse(J0146.Text, Nothing)) Then
             J0146.Text = 0
             'エラーフラグがFalseであれば
             If iJFlag = False Then
@@ -621,7 +621,7 @@ Partial Public Class J07011画
 
         J0147.Text = StrConv(J0147.Text, VbStrConv.Narrow, 0)
 
-        If Not (IsNumeric(J0147.Text)) Then
+        If Not (Decimal.TryParse(J0147.Text, Nothing)) Then
             J0147.Text = 0
             'エラーフラグがFalseであれば
             If iJFlag = False Then
@@ -635,7 +635,7 @@ Partial Public Class J07011画
 
         J0161.Text = StrConv(J0161.Text, VbStrConv.Narrow, 0)
 
-        If Not (IsNumeric(J0161.Text)) Then
+        If Not (Decimal.TryParse(J0161.Text, Nothing)) Then
             J0161.Text = 0
             'エラーフラグがFalseであれば
             If iJFlag = False Then
@@ -649,7 +649,7 @@ Partial Public Class J07011画
 
         J0162.Text = StrConv(J0162.Text, VbStrConv.Narrow, 0)
 
-        If Not (IsNumeric(J0162.Text)) Then
+        If Not (Decimal.TryParse(J0162.Text, Nothing)) Then
             J0162.Text = 0
             'エラーフラグがFalseであれば
             If iJFlag = False Then
@@ -663,7 +663,7 @@ Partial Public Class J07011画
 
         J0165.Text = StrConv(J0165.Text, VbStrConv.Narrow, 0)
 
-        If Not (IsNumeric(J0165.Text)) Then
+        If Not (Decimal.TryParse(J0165.Text, Nothing)) Then
             J0165.Text = 0
             'エラーフラグがFalseであれば
             If iJFlag = False Then
@@ -677,7 +677,7 @@ Partial Public Class J07011画
 
         J0166.Text = StrConv(J0166.Text, VbStrConv.Narrow, 0)
 
-        If Not (IsNumeric(J0166.Text)) Then
+        If Not (Decimal.TryParse(J0166.Text, Nothing)) Then
             J0166.Text = 0
             'エラーフラグがFalseであれば
             If iJFlag = False Then
@@ -691,7 +691,7 @@ Partial Public Class J07011画
 
         J0167.Text = StrConv(J0167.Text, VbStrConv.Narrow, 0)
 
-        If Not (IsNumeric(J0167.Text)) Then
+        If Not (Decimal.TryParse(J0167.Text, Nothing)) Then
             J0167.Text = 0
             'エラーフラグがFalseであれば
             If iJFlag = False Then
@@ -705,7 +705,7 @@ Partial Public Class J07011画
 
         J0171.Text = StrConv(J0171.Text, VbStrConv.Narrow, 0)
 
-        If Not (IsNumeric(J0171.Text)) Then
+        If Not (Decimal.TryParse(J0171.Text, Nothing)) Then
             J0171.Text = 0
             'エラーフラグがFalseであれば
             If iJFlag = False Then
@@ -719,7 +719,7 @@ Partial Public Class J07011画
 
         J0172.Text = StrConv(J0172.Text, VbStrConv.Narrow, 0)
 
-        If Not (IsNumeric(J0172.Text)) Then
+        If Not (Decimal.TryParse(J0172.Text, Nothing)) Then
             J0172.Text = 0
             'エラーフラグがFalseであれば
             If iJFlag = False Then
@@ -733,7 +733,7 @@ Partial Public Class J07011画
 
         J0175.Text = StrConv(J0175.Text, VbStrConv.Narrow, 0)
 
-        If Not (IsNumeric(J0175.Text)) Then
+        If Not (Decimal.TryParse(J0175.Text, Nothing)) Then
             J0175.Text = 0
             'エラーフラグがFalseであれば
             If iJFlag = False Then
@@ -747,7 +747,7 @@ Partial Public Class J07011画
 
         J0176.Text = StrConv(J0176.Text, VbStrConv.Narrow, 0)
 
-        If Not (IsNumeric(J0176.Text)) Then
+        If Not (Decimal.TryParse(J0176.Text, Nothing)) Then
             J0176.Text = 0
             'エラーフラグがFalseであれば
             If iJFlag = False Then
@@ -761,7 +761,7 @@ Partial Public Class J07011画
 
         J0177.Text = StrConv(J0177.Text, VbStrConv.Narrow, 0)
 
-        If Not (IsNumeric(J0177.Text)) Then
+        If Not (Decimal.TryParse(J0177.Text, Nothing)) Then
             J0177.Text = 0
             'エラーフラグがFalseであれば
             If iJFlag = False Then

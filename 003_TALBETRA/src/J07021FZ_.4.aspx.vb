@@ -26,7 +26,7 @@ Partial Public Class J07021FZ画
         ' valid 123. An empty or all-blank entry fails this test and is treated as an error, not
         ' as zero. A value shown with separators on an earlier post, such as 1,234, passes again
         ' here.
-        If Not IsNumeric(J001101.Text) Then
+        If Not Decimal.TryParse(J001101.Text, Nothing) Then
             ' The rejected text is replaced, not kept. After the alert the field shows 0, and
             ' posting again without editing it passes this check.
             J001101.Text = "0"
@@ -51,7 +51,7 @@ Partial Public Class J07021FZ画
         ' steps with only the control name changed, so a change to the rule has to be made in
         ' every block.
         J001201.Text = StrConv(J001201.Text, vbNarrow)
-        If Not IsNumeric(J001201.Text) Then
+        If Not Decimal.TryParse(J001201.Text, Nothing) Then
             J001201.Text = "0"
             If vError = False Then
                 vError = True
@@ -61,7 +61,7 @@ Partial Public Class J07021FZ画
             J001201.Text = String.Format("{0:###,###,###,##0}", CDec(J001201.Text))
         End If
         J001401.Text = StrConv(J001401.Text, vbNarrow)
-        If Not IsNumeric(J001401.Text) Then
+        If Not Decimal.TryParse(J001401.Text, Nothing) Then
             J001401.Text = "0"
             If vError = False Then
                 vError = True
@@ -71,7 +71,7 @@ Partial Public Class J07021FZ画
             J001401.Text = String.Format("{0:###,###,###,##0}", CDec(J001401.Text))
         End If
         J001501.Text = StrConv(J001501.Text, vbNarrow)
-        If Not IsNumeric(J001501.Text) Then
+        If Not Decimal.TryParse(J001501.Text, Nothing) Then
             J001501.Text = "0"
             If vError = False Then
                 vError = True
@@ -81,7 +81,7 @@ Partial Public Class J07021FZ画
             J001501.Text = String.Format("{0:###,###,###,##0}", CDec(J001501.Text))
         End If
         J001601.Text = StrConv(J001601.Text, vbNarrow)
-        If Not IsNumeric(J001601.Text) Then
+        If Not Decimal.TryParse(J001601.Text, Nothing) Then
             J001601.Text = "0"
             If vError = False Then
                 vError = True
@@ -92,7 +92,7 @@ Partial Public Class J07021FZ画
         End If
         ' Start of the nn = 02 group. It holds the same five fields as nn = 01, in the same order.
         J001102.Text = StrConv(J001102.Text, vbNarrow)
-        If Not IsNumeric(J001102.Text) Then
+        If Not Decimal.TryParse(J001102.Text, Nothing) Then
             J001102.Text = "0"
             If vError = False Then
                 vError = True
@@ -102,7 +102,7 @@ Partial Public Class J07021FZ画
             J001102.Text = String.Format("{0:###,###,###,##0}", CDec(J001102.Text))
         End If
         J001202.Text = StrConv(J001202.Text, vbNarrow)
-        If Not IsNumeric(J001202.Text) Then
+        If Not Decimal.TryParse(J001202.Text, Nothing) Then
             J001202.Text = "0"
             If vError = False Then
                 vError = True
@@ -112,7 +112,7 @@ Partial Public Class J07021FZ画
             J001202.Text = String.Format("{0:###,###,###,##0}", CDec(J001202.Text))
         End If
         J001402.Text = StrConv(J001402.Text, vbNarrow)
-        If Not IsNumeric(J001402.Text) Then
+        If Not Decimal.TryParse(J001402.Text, Nothing) Then
             J001402.Text = "0"
             If vError = False Then
                 vError = True
@@ -122,7 +122,7 @@ Partial Public Class J07021FZ画
             J001402.Text = String.Format("{0:###,###,###,##0}", CDec(J001402.Text))
         End If
         J001502.Text = StrConv(J001502.Text, vbNarrow)
-        If Not IsNumeric(J001502.Text) Then
+        If Not Decimal.TryParse(J001502.Text, Nothing) Then
             J001502.Text = "0"
             If vError = False Then
                 vError = True
@@ -132,7 +132,7 @@ Partial Public Class J07021FZ画
             J001502.Text = String.Format("{0:###,###,###,##0}", CDec(J001502.Text))
         End If
         J001602.Text = StrConv(J001602.Text, vbNarrow)
-        If Not IsNumeric(J001602.Text) Then
+        If Not Decimal.TryParse(J001602.Text, Nothing) Then
             J001602.Text = "0"
             If vError = False Then
                 vError = True
@@ -142,7 +142,7 @@ Partial Public Class J07021FZ画
             J001602.Text = String.Format("{0:###,###,###,##0}", CDec(J001602.Text))
         End If
         J001103.Text = StrConv(J001103.Text, vbNarrow)
-        If Not IsNumeric(J001103.Text) Then
+        If Not Decimal.TryParse(J001103.Text, Nothing) Then
             J001103.Text = "0"
             If vError = False Then
                 vError = True
@@ -152,7 +152,7 @@ Partial Public Class J07021FZ画
             J001103.Text = String.Format("{0:###,###,###,##0}", CDec(J001103.Text))
         End If
         J001203.Text = StrConv(J001203.Text, vbNarrow)
-        If Not IsNumeric(J001203.Text) Then
+        If Not Decimal.TryParse(J001203.Text, Nothing) Then
             J001203.Text = "0"
             If vError = False Then
                 vError = True
@@ -162,7 +162,7 @@ Partial Public Class J07021FZ画
             J001203.Text = String.Format("{0:###,###,###,##0}", CDec(J001203.Text))
         End If
         J001403.Text = StrConv(J001403.Text, vbNarrow)
-        If Not IsNumeric(J001403.Text) Then
+        If Not Decimal.TryParse(J001403.Text, Nothing) Then
             J001403.Text = "0"
             If vError = False Then
                 vError = True
@@ -172,7 +172,7 @@ Partial Public Class J07021FZ画
             J001403.Text = String.Format("{0:###,###,###,##0}", CDec(J001403.Text))
         End If
         J001503.Text = StrConv(J001503.Text, vbNarrow)
-        If Not IsNumeric(J001503.Text) Then
+        If Not Decimal.TryParse(J001503.Text, Nothing) Then
             J001503.Text = "0"
             If vError = False Then
                 vError = True
@@ -182,7 +182,7 @@ Partial Public Class J07021FZ画
             J001503.Text = String.Format("{0:###,###,###,##0}", CDec(J001503.Text))
         End If
         J001603.Text = StrConv(J001603.Text, vbNarrow)
-        If Not IsNumeric(J001603.Text) Then
+        If Not Decimal.TryParse(J001603.Text, Nothing) Then
             J001603.Text = "0"
             If vError = False Then
                 vError = True
@@ -192,7 +192,7 @@ Partial Public Class J07021FZ画
             J001603.Text = String.Format("{0:###,###,###,##0}", CDec(J001603.Text))
         End If
         J001104.Text = StrConv(J001104.Text, vbNarrow)
-        If Not IsNumeric(J001104.Text) Then
+        If Not Decimal.TryParse(J001104.Text, Nothing) Then
             J001104.Text = "0"
             If vError = False Then
                 vError = True
@@ -202,7 +202,7 @@ Partial Public Class J07021FZ画
             J001104.Text = String.Format("{0:###,###,###,##0}", CDec(J001104.Text))
         End If
         J001204.Text = StrConv(J001204.Text, vbNarrow)
-        If Not IsNumeric(J001204.Text) Then
+        If Not Decimal.TryParse(J001204.Text, Nothing) Then
             J001204.Text = "0"
             If vError = False Then
                 vError = True
@@ -212,7 +212,7 @@ Partial Public Class J07021FZ画
             J001204.Text = String.Format("{0:###,###,###,##0}", CDec(J001204.Text))
         End If
         J001404.Text = StrConv(J001404.Text, vbNarrow)
-        If Not IsNumeric(J001404.Text) Then
+        If Not Decimal.TryParse(J001404.Text, Nothing) Then
             J001404.Text = "0"
             If vError = False Then
                 vError = True
@@ -222,7 +222,7 @@ Partial Public Class J07021FZ画
             J001404.Text = String.Format("{0:###,###,###,##0}", CDec(J001404.Text))
         End If
         J001504.Text = StrConv(J001504.Text, vbNarrow)
-        If Not IsNumeric(J001504.Text) Then
+        If Not Decimal.TryParse(J001504.Text, Nothing) Then
             J001504.Text = "0"
             If vError = False Then
                 vError = True
@@ -232,7 +232,7 @@ Partial Public Class J07021FZ画
             J001504.Text = String.Format("{0:###,###,###,##0}", CDec(J001504.Text))
         End If
         J001604.Text = StrConv(J001604.Text, vbNarrow)
-        If Not IsNumeric(J001604.Text) Then
+        If Not Decimal.TryParse(J001604.Text, Nothing) Then
             J001604.Text = "0"
             If vError = False Then
                 vError = True
@@ -242,7 +242,7 @@ Partial Public Class J07021FZ画
             J001604.Text = String.Format("{0:###,###,###,##0}", CDec(J001604.Text))
         End If
         J001105.Text = StrConv(J001105.Text, vbNarrow)
-        If Not IsNumeric(J001105.Text) Then
+        If Not Decimal.TryParse(J001105.Text, Nothing) Then
             J001105.Text = "0"
             If vError = False Then
                 vError = True
@@ -252,7 +252,7 @@ Partial Public Class J07021FZ画
             J001105.Text = String.Format("{0:###,###,###,##0}", CDec(J001105.Text))
         End If
         J001205.Text = StrConv(J001205.Text, vbNarrow)
-        If Not IsNumeric(J001205.Text) Then
+        If Not Decimal.TryParse(J001205.Text, Nothing) Then
             J001205.Text = "0"
             If vError = False Then
                 vError = True
@@ -262,7 +262,7 @@ Partial Public Class J07021FZ画
             J001205.Text = String.Format("{0:###,###,###,##0}", CDec(J001205.Text))
         End If
         J001405.Text = StrConv(J001405.Text, vbNarrow)
-        If Not IsNumeric(J001405.Text) Then
+        If Not Decimal.TryParse(J001405.Text, Nothing) Then
             J001405.Text = "0"
             If vError = False Then
                 vError = True
@@ -272,7 +272,7 @@ Partial Public Class J07021FZ画
             J001405.Text = String.Format("{0:###,###,###,##0}", CDec(J001405.Text))
         End If
         J001505.Text = StrConv(J001505.Text, vbNarrow)
-        If Not IsNumeric(J001505.Text) Then
+        If Not Decimal.TryParse(J001505.Text, Nothing) Then
             J001505.Text = "0"
             If vError = False Then
                 vError = True
@@ -282,7 +282,7 @@ Partial Public Class J07021FZ画
             J001505.Text = String.Format("{0:###,###,###,##0}", CDec(J001505.Text))
         End If
         J001605.Text = StrConv(J001605.Text, vbNarrow)
-        If Not IsNumeric(J001605.Text) Then
+        If Not Decimal.TryParse(J001605.Text, Nothing) Then
             J001605.Text = "0"
             If vError = False Then
                 vError = True
@@ -292,7 +292,7 @@ Partial Public Class J07021FZ画
             J001605.Text = String.Format("{0:###,###,###,##0}", CDec(J001605.Text))
         End If
         J001106.Text = StrConv(J001106.Text, vbNarrow)
-        If Not IsNumeric(J001106.Text) Then
+        If Not Decimal.TryParse(J001106.Text, Nothing) Then
             J001106.Text = "0"
             If vError = False Then
                 vError = True
@@ -302,7 +302,7 @@ Partial Public Class J07021FZ画
             J001106.Text = String.Format("{0:###,###,###,##0}", CDec(J001106.Text))
         End If
         J001206.Text = StrConv(J001206.Text, vbNarrow)
-        If Not IsNumeric(J001206.Text) Then
+        If Not Decimal.TryParse(J001206.Text, Nothing) Then
             J001206.Text = "0"
             If vError = False Then
                 vError = True
@@ -312,7 +312,7 @@ Partial Public Class J07021FZ画
             J001206.Text = String.Format("{0:###,###,###,##0}", CDec(J001206.Text))
         End If
         J001406.Text = StrConv(J001406.Text, vbNarrow)
-        If Not IsNumeric(J001406.Text) Then
+        If Not Decimal.TryParse(J001406.Text, Nothing) Then
             J001406.Text = "0"
             If vError = False Then
                 vError = True
@@ -322,7 +322,7 @@ Partial Public Class J07021FZ画
             J001406.Text = String.Format("{0:###,###,###,##0}", CDec(J001406.Text))
         End If
         J001506.Text = StrConv(J001506.Text, vbNarrow)
-        If Not IsNumeric(J001506.Text) Then
+        If Not Decimal.TryParse(J001506.Text, Nothing) Then
             J001506.Text = "0"
             If vError = False Then
                 vError = True
@@ -332,7 +332,7 @@ Partial Public Class J07021FZ画
             J001506.Text = String.Format("{0:###,###,###,##0}", CDec(J001506.Text))
         End If
         J001606.Text = StrConv(J001606.Text, vbNarrow)
-        If Not IsNumeric(J001606.Text) Then
+        If Not Decimal.TryParse(J001606.Text, Nothing) Then
             J001606.Text = "0"
             If vError = False Then
                 vError = True
@@ -342,7 +342,7 @@ Partial Public Class J07021FZ画
             J001606.Text = String.Format("{0:###,###,###,##0}", CDec(J001606.Text))
         End If
         J001107.Text = StrConv(J001107.Text, vbNarrow)
-        If Not IsNumeric(J001107.Text) Then
+        If Not Decimal.TryParse(J001107.Text, Nothing) Then
             J001107.Text = "0"
             If vError = False Then
                 vError = True
@@ -352,7 +352,7 @@ Partial Public Class J07021FZ画
             J001107.Text = String.Format("{0:###,###,###,##0}", CDec(J001107.Text))
         End If
         J001207.Text = StrConv(J001207.Text, vbNarrow)
-        If Not IsNumeric(J001207.Text) Then
+        If Not Decimal.TryParse(J001207.Text, Nothing) Then
             J001207.Text = "0"
             If vError = False Then
                 vError = True
@@ -362,7 +362,7 @@ Partial Public Class J07021FZ画
             J001207.Text = String.Format("{0:###,###,###,##0}", CDec(J001207.Text))
         End If
         J001407.Text = StrConv(J001407.Text, vbNarrow)
-        If Not IsNumeric(J001407.Text) Then
+        If Not Decimal.TryParse(J001407.Text, Nothing) Then
             J001407.Text = "0"
             If vError = False Then
                 vError = True
@@ -372,7 +372,7 @@ Partial Public Class J07021FZ画
             J001407.Text = String.Format("{0:###,###,###,##0}", CDec(J001407.Text))
         End If
         J001507.Text = StrConv(J001507.Text, vbNarrow)
-        If Not IsNumeric(J001507.Text) Then
+        If Not Decimal.TryParse(J001507.Text, Nothing) Then
             J001507.Text = "0"
             If vError = False Then
                 vError = True
@@ -382,7 +382,7 @@ Partial Public Class J07021FZ画
             J001507.Text = String.Format("{0:###,###,###,##0}", CDec(J001507.Text))
         End If
         J001607.Text = StrConv(J001607.Text, vbNarrow)
-        If Not IsNumeric(J001607.Text) Then
+        If Not Decimal.TryParse(J001607.Text, Nothing) Then
             J001607.Text = "0"
             If vError = False Then
                 vError = True
@@ -392,7 +392,7 @@ Partial Public Class J07021FZ画
             J001607.Text = String.Format("{0:###,###,###,##0}", CDec(J001607.Text))
         End If
         J001108.Text = StrConv(J001108.Text, vbNarrow)
-        If Not IsNumeric(J001108.Text) Then
+        If Not Decimal.TryParse(J001108.Text, Nothing) Then
             J001108.Text = "0"
             If vError = False Then
                 vError = True
@@ -402,7 +402,7 @@ Partial Public Class J07021FZ画
             J001108.Text = String.Format("{0:###,###,###,##0}", CDec(J001108.Text))
         End If
         J001208.Text = StrConv(J001208.Text, vbNarrow)
-        If Not IsNumeric(J001208.Text) Then
+        If Not Decimal.TryParse(J001208.Text, Nothing) Then
             J001208.Text = "0"
             If vError = False Then
                 vError = True
@@ -412,7 +412,7 @@ Partial Public Class J07021FZ画
             J001208.Text = String.Format("{0:###,###,###,##0}", CDec(J001208.Text))
         End If
         J001408.Text = StrConv(J001408.Text, vbNarrow)
-        If Not IsNumeric(J001408.Text) Then
+        If Not Decimal.TryParse(J001408.Text, Nothing) Then
             J001408.Text = "0"
             If vError = False Then
                 vError = True
@@ -422,7 +422,7 @@ Partial Public Class J07021FZ画
             J001408.Text = String.Format("{0:###,###,###,##0}", CDec(J001408.Text))
         End If
         J001508.Text = StrConv(J001508.Text, vbNarrow)
-        If Not IsNumeric(J001508.Text) Then
+        If Not Decimal.TryParse(J001508.Text, Nothing) Then
             J001508.Text = "0"
             If vError = False Then
                 vError = True
@@ -432,7 +432,7 @@ Partial Public Class J07021FZ画
             J001508.Text = String.Format("{0:###,###,###,##0}", CDec(J001508.Text))
         End If
         J001608.Text = StrConv(J001608.Text, vbNarrow)
-        If Not IsNumeric(J001608.Text) Then
+        If Not Decimal.TryParse(J001608.Text, Nothing) Then
             J001608.Text = "0"
             If vError = False Then
                 vError = True
@@ -442,7 +442,7 @@ Partial Public Class J07021FZ画
             J001608.Text = String.Format("{0:###,###,###,##0}", CDec(J001608.Text))
         End If
         J001109.Text = StrConv(J001109.Text, vbNarrow)
-        If Not IsNumeric(J001109.Text) Then
+        If Not Decimal.TryParse(J001109.Text, Nothing) Then
             J001109.Text = "0"
             If vError = False Then
                 vError = True
@@ -452,7 +452,7 @@ Partial Public Class J07021FZ画
             J001109.Text = String.Format("{0:###,###,###,##0}", CDec(J001109.Text))
         End If
         J001209.Text = StrConv(J001209.Text, vbNarrow)
-        If Not IsNumeric(J001209.Text) Then
+        If Not Decimal.TryParse(J001209.Text, Nothing) Then
             J001209.Text = "0"
             If vError = False Then
                 vError = True
@@ -462,7 +462,7 @@ Partial Public Class J07021FZ画
             J001209.Text = String.Format("{0:###,###,###,##0}", CDec(J001209.Text))
         End If
         J001409.Text = StrConv(J001409.Text, vbNarrow)
-        If Not IsNumeric(J001409.Text) Then
+        If Not Decimal.TryParse(J001409.Text, Nothing) Then
             J001409.Text = "0"
             If vError = False Then
                 vError = True
@@ -472,7 +472,7 @@ Partial Public Class J07021FZ画
             J001409.Text = String.Format("{0:###,###,###,##0}", CDec(J001409.Text))
         End If
         J001509.Text = StrConv(J001509.Text, vbNarrow)
-        If Not IsNumeric(J001509.Text) Then
+        If Not Decimal.TryParse(J001509.Text, Nothing) Then
             J001509.Text = "0"
             If vError = False Then
                 vError = True
@@ -482,7 +482,7 @@ Partial Public Class J07021FZ画
             J001509.Text = String.Format("{0:###,###,###,##0}", CDec(J001509.Text))
         End If
         J001609.Text = StrConv(J001609.Text, vbNarrow)
-        If Not IsNumeric(J001609.Text) Then
+        If Not Decimal.TryParse(J001609.Text, Nothing) Then
             J001609.Text = "0"
             If vError = False Then
                 vError = True
@@ -492,7 +492,7 @@ Partial Public Class J07021FZ画
             J001609.Text = String.Format("{0:###,###,###,##0}", CDec(J001609.Text))
         End If
         J001110.Text = StrConv(J001110.Text, vbNarrow)
-        If Not IsNumeric(J001110.Text) Then
+        If Not Decimal.TryParse(J001110.Text, Nothing) Then
             J001110.Text = "0"
             If vError = False Then
                 vError = True
@@ -502,7 +502,7 @@ Partial Public Class J07021FZ画
             J001110.Text = String.Format("{0:###,###,###,##0}", CDec(J001110.Text))
         End If
         J001210.Text = StrConv(J001210.Text, vbNarrow)
-        If Not IsNumeric(J001210.Text) Then
+        If Not Decimal.TryParse(J001210.Text, Nothing) Then
             J001210.Text = "0"
             If vError = False Then
                 vError = True
@@ -512,7 +512,7 @@ Partial Public Class J07021FZ画
             J001210.Text = String.Format("{0:###,###,###,##0}", CDec(J001210.Text))
         End If
         J001410.Text = StrConv(J001410.Text, vbNarrow)
-        If Not IsNumeric(J001410.Text) Then
+        If Not Decimal.TryParse(J001410.Text, Nothing) Then
             J001410.Text = "0"
             If vError = False Then
                 vError = True
@@ -522,7 +522,7 @@ Partial Public Class J07021FZ画
             J001410.Text = String.Format("{0:###,###,###,##0}", CDec(J001410.Text))
         End If
         J001510.Text = StrConv(J001510.Text, vbNarrow)
-        If Not IsNumeric(J001510.Text) Then
+        If Not Decimal.TryParse(J001510.Text, Nothing) Then
             J001510.Text = "0"
             If vError = False Then
                 vError = True
@@ -532,7 +532,7 @@ Partial Public Class J07021FZ画
             J001510.Text = String.Format("{0:###,###,###,##0}", CDec(J001510.Text))
         End If
         J001610.Text = StrConv(J001610.Text, vbNarrow)
-        If Not IsNumeric(J001610.Text) Then
+        If Not Decimal.TryParse(J001610.Text, Nothing) Then
             J001610.Text = "0"
             If vError = False Then
                 vError = True
@@ -542,7 +542,7 @@ Partial Public Class J07021FZ画
             J001610.Text = String.Format("{0:###,###,###,##0}", CDec(J001610.Text))
         End If
         J001111.Text = StrConv(J001111.Text, vbNarrow)
-        If Not IsNumeric(J001111.Text) Then
+        If Not Decimal.TryParse(J001111.Text, Nothing) Then
             J001111.Text = "0"
             If vError = False Then
                 vError = True
@@ -552,7 +552,7 @@ Partial Public Class J07021FZ画
             J001111.Text = String.Format("{0:###,###,###,##0}", CDec(J001111.Text))
         End If
         J001211.Text = StrConv(J001211.Text, vbNarrow)
-        If Not IsNumeric(J001211.Text) Then
+        If Not Decimal.TryParse(J001211.Text, Nothing) Then
             J001211.Text = "0"
             If vError = False Then
                 vError = True
@@ -562,7 +562,7 @@ Partial Public Class J07021FZ画
             J001211.Text = String.Format("{0:###,###,###,##0}", CDec(J001211.Text))
         End If
         J001411.Text = StrConv(J001411.Text, vbNarrow)
-        If Not IsNumeric(J001411.Text) Then
+        If Not Decimal.TryParse(J001411.Text, Nothing) Then
             J001411.Text = "0"
             If vError = False Then
                 vError = True
@@ -572,7 +572,7 @@ Partial Public Class J07021FZ画
             J001411.Text = String.Format("{0:###,###,###,##0}", CDec(J001411.Text))
         End If
         J001511.Text = StrConv(J001511.Text, vbNarrow)
-        If Not IsNumeric(J001511.Text) Then
+        If Not Decimal.TryParse(J001511.Text, Nothing) Then
             J001511.Text = "0"
             If vError = False Then
                 vError = True
@@ -582,7 +582,7 @@ Partial Public Class J07021FZ画
             J001511.Text = String.Format("{0:###,###,###,##0}", CDec(J001511.Text))
         End If
         J001611.Text = StrConv(J001611.Text, vbNarrow)
-        If Not IsNumeric(J001611.Text) Then
+        If Not Decimal.TryParse(J001611.Text, Nothing) Then
             J001611.Text = "0"
             If vError = False Then
                 vError = True
@@ -592,7 +592,7 @@ Partial Public Class J07021FZ画
             J001611.Text = String.Format("{0:###,###,###,##0}", CDec(J001611.Text))
         End If
         J001112.Text = StrConv(J001112.Text, vbNarrow)
-        If Not IsNumeric(J001112.Text) Then
+        If Not Decimal.TryParse(J001112.Text, Nothing) Then
             J001112.Text = "0"
             If vError = False Then
                 vError = True
@@ -602,7 +602,7 @@ Partial Public Class J07021FZ画
             J001112.Text = String.Format("{0:###,###,###,##0}", CDec(J001112.Text))
         End If
         J001212.Text = StrConv(J001212.Text, vbNarrow)
-        If Not IsNumeric(J001212.Text) Then
+        If Not Decimal.TryParse(J001212.Text, Nothing) Then
             J001212.Text = "0"
             If vError = False Then
                 vError = True
@@ -612,7 +612,7 @@ Partial Public Class J07021FZ画
             J001212.Text = String.Format("{0:###,###,###,##0}", CDec(J001212.Text))
         End If
         J001412.Text = StrConv(J001412.Text, vbNarrow)
-        If Not IsNumeric(J001412.Text) Then
+        If Not Decimal.TryParse(J001412.Text, Nothing) Then
             J001412.Text = "0"
             If vError = False Then
                 vError = True
@@ -622,7 +622,7 @@ Partial Public Class J07021FZ画
             J001412.Text = String.Format("{0:###,###,###,##0}", CDec(J001412.Text))
         End If
         J001512.Text = StrConv(J001512.Text, vbNarrow)
-        If Not IsNumeric(J001512.Text) Then
+        If Not Decimal.TryParse(J001512.Text, Nothing) Then
             J001512.Text = "0"
             If vError = False Then
                 vError = True
@@ -632,7 +632,7 @@ Partial Public Class J07021FZ画
             J001512.Text = String.Format("{0:###,###,###,##0}", CDec(J001512.Text))
         End If
         J001612.Text = StrConv(J001612.Text, vbNarrow)
-        If Not IsNumeric(J001612.Text) Then
+        If Not Decimal.TryParse(J001612.Text, Nothing) Then
             J001612.Text = "0"
             If vError = False Then
                 vError = True
@@ -642,7 +642,7 @@ Partial Public Class J07021FZ画
             J001612.Text = String.Format("{0:###,###,###,##0}", CDec(J001612.Text))
         End If
         J001113.Text = StrConv(J001113.Text, vbNarrow)
-        If Not IsNumeric(J001113.Text) Then
+        If Not Decimal.TryParse(J001113.Text, Nothing) Then
             J001113.Text = "0"
             If vError = False Then
                 vError = True
@@ -652,7 +652,7 @@ Partial Public Class J07021FZ画
             J001113.Text = String.Format("{0:###,###,###,##0}", CDec(J001113.Text))
         End If
         J001213.Text = StrConv(J001213.Text, vbNarrow)
-        If Not IsNumeric(J001213.Text) Then
+        If Not Decimal.TryParse(J001213.Text, Nothing) Then
             J001213.Text = "0"
             If vError = False Then
                 vError = True
@@ -662,7 +662,7 @@ Partial Public Class J07021FZ画
             J001213.Text = String.Format("{0:###,###,###,##0}", CDec(J001213.Text))
         End If
         J001413.Text = StrConv(J001413.Text, vbNarrow)
-        If Not IsNumeric(J001413.Text) Then
+        If Not Decimal.TryParse(J001413.Text, Nothing) Then
             J001413.Text = "0"
             If vError = False Then
                 vError = True
@@ -672,7 +672,7 @@ Partial Public Class J07021FZ画
             J001413.Text = String.Format("{0:###,###,###,##0}", CDec(J001413.Text))
         End If
         J001513.Text = StrConv(J001513.Text, vbNarrow)
-        If Not IsNumeric(J001513.Text) Then
+        If Not Decimal.TryParse(J001513.Text, Nothing) Then
             J001513.Text = "0"
             If vError = False Then
                 vError = True
@@ -682,7 +682,7 @@ Partial Public Class J07021FZ画
             J001513.Text = String.Format("{0:###,###,###,##0}", CDec(J001513.Text))
         End If
         J001613.Text = StrConv(J001613.Text, vbNarrow)
-        If Not IsNumeric(J001613.Text) Then
+        If Not Decimal.TryParse(J001613.Text, Nothing) Then
             J001613.Text = "0"
             If vError = False Then
                 vError = True
@@ -692,7 +692,7 @@ Partial Public Class J07021FZ画
             J001613.Text = String.Format("{0:###,###,###,##0}", CDec(J001613.Text))
         End If
         J001114.Text = StrConv(J001114.Text, vbNarrow)
-        If Not IsNumeric(J001114.Text) Then
+        If Not Decimal.TryParse(J001114.Text, Nothing) Then
             J001114.Text = "0"
             If vError = False Then
                 vError = True
@@ -702,7 +702,7 @@ Partial Public Class J07021FZ画
             J001114.Text = String.Format("{0:###,###,###,##0}", CDec(J001114.Text))
         End If
         J001214.Text = StrConv(J001214.Text, vbNarrow)
-        If Not IsNumeric(J001214.Text) Then
+        If Not Decimal.TryParse(J001214.Text, Nothing) Then
             J001214.Text = "0"
             If vError = False Then
                 vError = True
@@ -712,7 +712,7 @@ Partial Public Class J07021FZ画
             J001214.Text = String.Format("{0:###,###,###,##0}", CDec(J001214.Text))
         End If
         J001414.Text = StrConv(J001414.Text, vbNarrow)
-        If Not IsNumeric(J001414.Text) Then
+        If Not Decimal.TryParse(J001414.Text, Nothing) Then
             J001414.Text = "0"
             If vError = False Then
                 vError = True
@@ -722,7 +722,7 @@ Partial Public Class J07021FZ画
             J001414.Text = String.Format("{0:###,###,###,##0}", CDec(J001414.Text))
         End If
         J001514.Text = StrConv(J001514.Text, vbNarrow)
-        If Not IsNumeric(J001514.Text) Then
+        If Not Decimal.TryParse(J001514.Text, Nothing) Then
             J001514.Text = "0"
             If vError = False Then
                 vError = True
@@ -732,7 +732,7 @@ Partial Public Class J07021FZ画
             J001514.Text = String.Format("{0:###,###,###,##0}", CDec(J001514.Text))
         End If
         J001614.Text = StrConv(J001614.Text, vbNarrow)
-        If Not IsNumeric(J001614.Text) Then
+        If Not Decimal.TryParse(J001614.Text, Nothing) Then
             J001614.Text = "0"
             If vError = False Then
                 vError = True
@@ -742,7 +742,7 @@ Partial Public Class J07021FZ画
             J001614.Text = String.Format("{0:###,###,###,##0}", CDec(J001614.Text))
         End If
         J001115.Text = StrConv(J001115.Text, vbNarrow)
-        If Not IsNumeric(J001115.Text) Then
+        If Not Decimal.TryParse(J001115.Text, Nothing) Then
             J001115.Text = "0"
             If vError = False Then
                 vError = True
@@ -752,7 +752,7 @@ Partial Public Class J07021FZ画
             J001115.Text = String.Format("{0:###,###,###,##0}", CDec(J001115.Text))
         End If
         J001215.Text = StrConv(J001215.Text, vbNarrow)
-        If Not IsNumeric(J001215.Text) Then
+        If Not Decimal.TryParse(J001215.Text, Nothing) Then
             J001215.Text = "0"
             If vError = False Then
                 vError = True
@@ -762,7 +762,7 @@ Partial Public Class J07021FZ画
             J001215.Text = String.Format("{0:###,###,###,##0}", CDec(J001215.Text))
         End If
         J001415.Text = StrConv(J001415.Text, vbNarrow)
-        If Not IsNumeric(J001415.Text) Then
+        If Not Decimal.TryParse(J001415.Text, Nothing) Then
             J001415.Text = "0"
             If vError = False Then
                 vError = True
@@ -772,7 +772,7 @@ Partial Public Class J07021FZ画
             J001415.Text = String.Format("{0:###,###,###,##0}", CDec(J001415.Text))
         End If
         J001515.Text = StrConv(J001515.Text, vbNarrow)
-        If Not IsNumeric(J001515.Text) Then
+        If Not Decimal.TryParse(J001515.Text, Nothing) Then
             J001515.Text = "0"
             If vError = False Then
                 vError = True
@@ -782,7 +782,7 @@ Partial Public Class J07021FZ画
             J001515.Text = String.Format("{0:###,###,###,##0}", CDec(J001515.Text))
         End If
         J001615.Text = StrConv(J001615.Text, vbNarrow)
-        If Not IsNumeric(J001615.Text) Then
+        If Not Decimal.TryParse(J001615.Text, Nothing) Then
             J001615.Text = "0"
             If vError = False Then
                 vError = True
@@ -792,7 +792,7 @@ Partial Public Class J07021FZ画
             J001615.Text = String.Format("{0:###,###,###,##0}", CDec(J001615.Text))
         End If
         J001116.Text = StrConv(J001116.Text, vbNarrow)
-        If Not IsNumeric(J001116.Text) Then
+        If Not Decimal.TryParse(J001116.Text, Nothing) Then
             J001116.Text = "0"
             If vError = False Then
                 vError = True
@@ -802,7 +802,7 @@ Partial Public Class J07021FZ画
             J001116.Text = String.Format("{0:###,###,###,##0}", CDec(J001116.Text))
         End If
         J001216.Text = StrConv(J001216.Text, vbNarrow)
-        If Not IsNumeric(J001216.Text) Then
+        If Not Decimal.TryParse(J001216.Text, Nothing) Then
             J001216.Text = "0"
             If vError = False Then
                 vError = True
@@ -812,7 +812,7 @@ Partial Public Class J07021FZ画
             J001216.Text = String.Format("{0:###,###,###,##0}", CDec(J001216.Text))
         End If
         J001416.Text = StrConv(J001416.Text, vbNarrow)
-        If Not IsNumeric(J001416.Text) Then
+        If Not Decimal.TryParse(J001416.Text, Nothing) Then
             J001416.Text = "0"
             If vError = False Then
                 vError = True
@@ -822,7 +822,7 @@ Partial Public Class J07021FZ画
             J001416.Text = String.Format("{0:###,###,###,##0}", CDec(J001416.Text))
         End If
         J001516.Text = StrConv(J001516.Text, vbNarrow)
-        If Not IsNumeric(J001516.Text) Then
+        If Not Decimal.TryParse(J001516.Text, Nothing) Then
             J001516.Text = "0"
             If vError = False Then
                 vError = True
@@ -832,7 +832,7 @@ Partial Public Class J07021FZ画
             J001516.Text = String.Format("{0:###,###,###,##0}", CDec(J001516.Text))
         End If
         J001616.Text = StrConv(J001616.Text, vbNarrow)
-        If Not IsNumeric(J001616.Text) Then
+        If Not Decimal.TryParse(J001616.Text, Nothing) Then
             J001616.Text = "0"
             If vError = False Then
                 vError = True
@@ -842,7 +842,7 @@ Partial Public Class J07021FZ画
             J001616.Text = String.Format("{0:###,###,###,##0}", CDec(J001616.Text))
         End If
         J001117.Text = StrConv(J001117.Text, vbNarrow)
-        If Not IsNumeric(J001117.Text) Then
+        If Not Decimal.TryParse(J001117.Text, Nothing) Then
             J001117.Text = "0"
             If vError = False Then
                 vError = True
@@ -852,7 +852,7 @@ Partial Public Class J07021FZ画
             J001117.Text = String.Format("{0:###,###,###,##0}", CDec(J001117.Text))
         End If
         J001217.Text = StrConv(J001217.Text, vbNarrow)
-        If Not IsNumeric(J001217.Text) Then
+        If Not Decimal.TryParse(J001217.Text, Nothing) Then
             J001217.Text = "0"
             If vError = False Then
                 vError = True
@@ -862,7 +862,7 @@ Partial Public Class J07021FZ画
             J001217.Text = String.Format("{0:###,###,###,##0}", CDec(J001217.Text))
         End If
         J001417.Text = StrConv(J001417.Text, vbNarrow)
-        If Not IsNumeric(J001417.Text) Then
+        If Not Decimal.TryParse(J001417.Text, Nothing) Then
             J001417.Text = "0"
             If vError = False Then
                 vError = True
@@ -872,7 +872,7 @@ Partial Public Class J07021FZ画
             J001417.Text = String.Format("{0:###,###,###,##0}", CDec(J001417.Text))
         End If
         J001517.Text = StrConv(J001517.Text, vbNarrow)
-        If Not IsNumeric(J001517.Text) Then
+        If Not Decimal.TryParse(J001517.Text, Nothing) Then
             J001517.Text = "0"
             If vError = False Then
                 vError = True
@@ -882,7 +882,7 @@ Partial Public Class J07021FZ画
             J001517.Text = String.Format("{0:###,###,###,##0}", CDec(J001517.Text))
         End If
         J001617.Text = StrConv(J001617.Text, vbNarrow)
-        If Not IsNumeric(J001617.Text) Then
+        If Not Decimal.TryParse(J001617.Text, Nothing) Then
             J001617.Text = "0"
             If vError = False Then
                 vError = True
@@ -892,7 +892,7 @@ Partial Public Class J07021FZ画
             J001617.Text = String.Format("{0:###,###,###,##0}", CDec(J001617.Text))
         End If
         J001118.Text = StrConv(J001118.Text, vbNarrow)
-        If Not IsNumeric(J001118.Text) Then
+        If Not Decimal.TryParse(J001118.Text, Nothing) Then
             J001118.Text = "0"
             If vError = False Then
                 vError = True
@@ -902,7 +902,7 @@ Partial Public Class J07021FZ画
             J001118.Text = String.Format("{0:###,###,###,##0}", CDec(J001118.Text))
         End If
         J001218.Text = StrConv(J001218.Text, vbNarrow)
-        If Not IsNumeric(J001218.Text) Then
+        If Not Decimal.TryParse(J001218.Text, Nothing) Then
             J001218.Text = "0"
             If vError = False Then
                 vError = True
@@ -912,7 +912,7 @@ Partial Public Class J07021FZ画
             J001218.Text = String.Format("{0:###,###,###,##0}", CDec(J001218.Text))
         End If
         J001418.Text = StrConv(J001418.Text, vbNarrow)
-        If Not IsNumeric(J001418.Text) Then
+        If Not Decimal.TryParse(J001418.Text, Nothing) Then
             J001418.Text = "0"
             If vError = False Then
                 vError = True
@@ -922,7 +922,7 @@ Partial Public Class J07021FZ画
             J001418.Text = String.Format("{0:###,###,###,##0}", CDec(J001418.Text))
         End If
         J001518.Text = StrConv(J001518.Text, vbNarrow)
-        If Not IsNumeric(J001518.Text) Then
+        If Not Decimal.TryParse(J001518.Text, Nothing) Then
             J001518.Text = "0"
             If vError = False Then
                 vError = True
@@ -932,7 +932,7 @@ Partial Public Class J07021FZ画
             J001518.Text = String.Format("{0:###,###,###,##0}", CDec(J001518.Text))
         End If
         J001618.Text = StrConv(J001618.Text, vbNarrow)
-        If Not IsNumeric(J001618.Text) Then
+        If Not Decimal.TryParse(J001618.Text, Nothing) Then
             J001618.Text = "0"
             If vError = False Then
                 vError = True
@@ -942,7 +942,7 @@ Partial Public Class J07021FZ画
             J001618.Text = String.Format("{0:###,###,###,##0}", CDec(J001618.Text))
         End If
         J001119.Text = StrConv(J001119.Text, vbNarrow)
-        If Not IsNumeric(J001119.Text) Then
+        If Not Decimal.TryParse(J001119.Text, Nothing) Then
             J001119.Text = "0"
             If vError = False Then
                 vError = True
@@ -952,7 +952,7 @@ Partial Public Class J07021FZ画
             J001119.Text = String.Format("{0:###,###,###,##0}", CDec(J001119.Text))
         End If
         J001219.Text = StrConv(J001219.Text, vbNarrow)
-        If Not IsNumeric(J001219.Text) Then
+        If Not Decimal.TryParse(J001219.Text, Nothing) Then
             J001219.Text = "0"
             If vError = False Then
                 vError = True
@@ -962,7 +962,7 @@ Partial Public Class J07021FZ画
             J001219.Text = String.Format("{0:###,###,###,##0}", CDec(J001219.Text))
         End If
         J001419.Text = StrConv(J001419.Text, vbNarrow)
-        If Not IsNumeric(J001419.Text) Then
+        If Not Decimal.TryParse(J001419.Text, Nothing) Then
             J001419.Text = "0"
             If vError = False Then
                 vError = True
@@ -972,7 +972,7 @@ Partial Public Class J07021FZ画
             J001419.Text = String.Format("{0:###,###,###,##0}", CDec(J001419.Text))
         End If
         J001519.Text = StrConv(J001519.Text, vbNarrow)
-        If Not IsNumeric(J001519.Text) Then
+        If Not Decimal.TryParse(J001519.Text, Nothing) Then
             J001519.Text = "0"
             If vError = False Then
                 vError = True
@@ -982,7 +982,7 @@ Partial Public Class J07021FZ画
             J001519.Text = String.Format("{0:###,###,###,##0}", CDec(J001519.Text))
         End If
         J001619.Text = StrConv(J001619.Text, vbNarrow)
-        If Not IsNumeric(J001619.Text) Then
+        If Not Decimal.TryParse(J001619.Text, Nothing) Then
             J001619.Text = "0"
             If vError = False Then
                 vError = True
@@ -992,7 +992,7 @@ Partial Public Class J07021FZ画
             J001619.Text = String.Format("{0:###,###,###,##0}", CDec(J001619.Text))
         End If
         J001120.Text = StrConv(J001120.Text, vbNarrow)
-        If Not IsNumeric(J001120.Text) Then
+        If Not Decimal.TryParse(J001120.Text, Nothing) Then
             J001120.Text = "0"
             If vError = False Then
                 vError = True
@@ -1002,7 +1002,7 @@ Partial Public Class J07021FZ画
             J001120.Text = String.Format("{0:###,###,###,##0}", CDec(J001120.Text))
         End If
         J001220.Text = StrConv(J001220.Text, vbNarrow)
-        If Not IsNumeric(J001220.Text) Then
+        If Not Decimal.TryParse(J001220.Text, Nothing) Then
             J001220.Text = "0"
             If vError = False Then
                 vError = True
@@ -1012,7 +1012,7 @@ Partial Public Class J07021FZ画
             J001220.Text = String.Format("{0:###,###,###,##0}", CDec(J001220.Text))
         End If
         J001420.Text = StrConv(J001420.Text, vbNarrow)
-        If Not IsNumeric(J001420.Text) Then
+        If Not Decimal.TryParse(J001420.Text, Nothing) Then
             J001420.Text = "0"
             If vError = False Then
                 vError = True
@@ -1022,7 +1022,7 @@ Partial Public Class J07021FZ画
             J001420.Text = String.Format("{0:###,###,###,##0}", CDec(J001420.Text))
         End If
         J001520.Text = StrConv(J001520.Text, vbNarrow)
-        If Not IsNumeric(J001520.Text) Then
+        If Not Decimal.TryParse(J001520.Text, Nothing) Then
             J001520.Text = "0"
             If vError = False Then
                 vError = True
@@ -1032,7 +1032,7 @@ Partial Public Class J07021FZ画
             J001520.Text = String.Format("{0:###,###,###,##0}", CDec(J001520.Text))
         End If
         J001620.Text = StrConv(J001620.Text, vbNarrow)
-        If Not IsNumeric(J001620.Text) Then
+        If Not Decimal.TryParse(J001620.Text, Nothing) Then
             J001620.Text = "0"
             If vError = False Then
                 vError = True
@@ -1042,7 +1042,7 @@ Partial Public Class J07021FZ画
             J001620.Text = String.Format("{0:###,###,###,##0}", CDec(J001620.Text))
         End If
         J001121.Text = StrConv(J001121.Text, vbNarrow)
-        If Not IsNumeric(J001121.Text) Then
+        If Not Decimal.TryParse(J001121.Text, Nothing) Then
             J001121.Text = "0"
             If vError = False Then
                 vError = True
@@ -1052,7 +1052,7 @@ Partial Public Class J07021FZ画
             J001121.Text = String.Format("{0:###,###,###,##0}", CDec(J001121.Text))
         End If
         J001221.Text = StrConv(J001221.Text, vbNarrow)
-        If Not IsNumeric(J001221.Text) Then
+        If Not Decimal.TryParse(J001221.Text, Nothing) Then
             J001221.Text = "0"
             If vError = False Then
                 vError = True
@@ -1062,7 +1062,7 @@ Partial Public Class J07021FZ画
             J001221.Text = String.Format("{0:###,###,###,##0}", CDec(J001221.Text))
         End If
         J001421.Text = StrConv(J001421.Text, vbNarrow)
-        If Not IsNumeric(J001421.Text) Then
+        If Not Decimal.TryParse(J001421.Text, Nothing) Then
             J001421.Text = "0"
             If vError = False Then
                 vError = True
@@ -1072,7 +1072,7 @@ Partial Public Class J07021FZ画
             J001421.Text = String.Format("{0:###,###,###,##0}", CDec(J001421.Text))
         End If
         J001521.Text = StrConv(J001521.Text, vbNarrow)
-        If Not IsNumeric(J001521.Text) Then
+        If Not Decimal.TryParse(J001521.Text, Nothing) Then
             J001521.Text = "0"
             If vError = False Then
                 vError = True
@@ -1082,7 +1082,7 @@ Partial Public Class J07021FZ画
             J001521.Text = String.Format("{0:###,###,###,##0}", CDec(J001521.Text))
         End If
         J001621.Text = StrConv(J001621.Text, vbNarrow)
-        If Not IsNumeric(J001621.Text) Then
+        If Not Decimal.TryParse(J001621.Text, Nothing) Then
             J001621.Text = "0"
             If vError = False Then
                 vError = True
@@ -1092,7 +1092,7 @@ Partial Public Class J07021FZ画
             J001621.Text = String.Format("{0:###,###,###,##0}", CDec(J001621.Text))
         End If
         J001122.Text = StrConv(J001122.Text, vbNarrow)
-        If Not IsNumeric(J001122.Text) Then
+        If Not Decimal.TryParse(J001122.Text, Nothing) Then
             J001122.Text = "0"
             If vError = False Then
                 vError = True
@@ -1102,7 +1102,7 @@ Partial Public Class J07021FZ画
             J001122.Text = String.Format("{0:###,###,###,##0}", CDec(J001122.Text))
         End If
         J001222.Text = StrConv(J001222.Text, vbNarrow)
-        If Not IsNumeric(J001222.Text) Then
+        If Not Decimal.TryParse(J001222.Text, Nothing) Then
             J001222.Text = "0"
             If vError = False Then
                 vError = True
@@ -1112,7 +1112,7 @@ Partial Public Class J07021FZ画
             J001222.Text = String.Format("{0:###,###,###,##0}", CDec(J001222.Text))
         End If
         J001422.Text = StrConv(J001422.Text, vbNarrow)
-        If Not IsNumeric(J001422.Text) Then
+        If Not Decimal.TryParse(J001422.Text, Nothing) Then
             J001422.Text = "0"
             If vError = False Then
                 vError = True
@@ -1122,7 +1122,7 @@ Partial Public Class J07021FZ画
             J001422.Text = String.Format("{0:###,###,###,##0}", CDec(J001422.Text))
         End If
         J001522.Text = StrConv(J001522.Text, vbNarrow)
-        If Not IsNumeric(J001522.Text) Then
+        If Not Decimal.TryParse(J001522.Text, Nothing) Then
             J001522.Text = "0"
             If vError = False Then
                 vError = True
@@ -1132,7 +1132,7 @@ Partial Public Class J07021FZ画
             J001522.Text = String.Format("{0:###,###,###,##0}", CDec(J001522.Text))
         End If
         J001622.Text = StrConv(J001622.Text, vbNarrow)
-        If Not IsNumeric(J001622.Text) Then
+        If Not Decimal.TryParse(J001622.Text, Nothing) Then
             J001622.Text = "0"
             If vError = False Then
                 vError = True
@@ -1142,7 +1142,7 @@ Partial Public Class J07021FZ画
             J001622.Text = String.Format("{0:###,###,###,##0}", CDec(J001622.Text))
         End If
         J001123.Text = StrConv(J001123.Text, vbNarrow)
-        If Not IsNumeric(J001123.Text) Then
+        If Not Decimal.TryParse(J001123.Text, Nothing) Then
             J001123.Text = "0"
             If vError = False Then
                 vError = True
@@ -1152,7 +1152,7 @@ Partial Public Class J07021FZ画
             J001123.Text = String.Format("{0:###,###,###,##0}", CDec(J001123.Text))
         End If
         J001223.Text = StrConv(J001223.Text, vbNarrow)
-        If Not IsNumeric(J001223.Text) Then
+        If Not Decimal.TryParse(J001223.Text, Nothing) Then
             J001223.Text = "0"
             If vError = False Then
                 vError = True
@@ -1162,7 +1162,7 @@ Partial Public Class J07021FZ画
             J001223.Text = String.Format("{0:###,###,###,##0}", CDec(J001223.Text))
         End If
         J001423.Text = StrConv(J001423.Text, vbNarrow)
-        If Not IsNumeric(J001423.Text) Then
+        If Not Decimal.TryParse(J001423.Text, Nothing) Then
             J001423.Text = "0"
             If vError = False Then
                 vError = True
@@ -1172,7 +1172,7 @@ Partial Public Class J07021FZ画
             J001423.Text = String.Format("{0:###,###,###,##0}", CDec(J001423.Text))
         End If
         J001523.Text = StrConv(J001523.Text, vbNarrow)
-        If Not IsNumeric(J001523.Text) Then
+        If Not Decimal.TryParse(J001523.Text, Nothing) Then
             J001523.Text = "0"
             If vError = False Then
                 vError = True
@@ -1182,7 +1182,7 @@ Partial Public Class J07021FZ画
             J001523.Text = String.Format("{0:###,###,###,##0}", CDec(J001523.Text))
         End If
         J001623.Text = StrConv(J001623.Text, vbNarrow)
-        If Not IsNumeric(J001623.Text) Then
+        If Not Decimal.TryParse(J001623.Text, Nothing) Then
             J001623.Text = "0"
             If vError = False Then
                 vError = True
@@ -1192,7 +1192,7 @@ Partial Public Class J07021FZ画
             J001623.Text = String.Format("{0:###,###,###,##0}", CDec(J001623.Text))
         End If
         J001124.Text = StrConv(J001124.Text, vbNarrow)
-        If Not IsNumeric(J001124.Text) Then
+        If Not Decimal.TryParse(J001124.Text, Nothing) Then
             J001124.Text = "0"
             If vError = False Then
                 vError = True
@@ -1202,7 +1202,7 @@ Partial Public Class J07021FZ画
             J001124.Text = String.Format("{0:###,###,###,##0}", CDec(J001124.Text))
         End If
         J001224.Text = StrConv(J001224.Text, vbNarrow)
-        If Not IsNumeric(J001224.Text) Then
+        If Not Decimal.TryParse(J001224.Text, Nothing) Then
             J001224.Text = "0"
             If vError = False Then
                 vError = True
@@ -1212,7 +1212,7 @@ Partial Public Class J07021FZ画
             J001224.Text = String.Format("{0:###,###,###,##0}", CDec(J001224.Text))
         End If
         J001424.Text = StrConv(J001424.Text, vbNarrow)
-        If Not IsNumeric(J001424.Text) Then
+        If Not Decimal.TryParse(J001424.Text, Nothing) Then
             J001424.Text = "0"
             If vError = False Then
                 vError = True
@@ -1222,7 +1222,7 @@ Partial Public Class J07021FZ画
             J001424.Text = String.Format("{0:###,###,###,##0}", CDec(J001424.Text))
         End If
         J001524.Text = StrConv(J001524.Text, vbNarrow)
-        If Not IsNumeric(J001524.Text) Then
+        If Not Decimal.TryParse(J001524.Text, Nothing) Then
             J001524.Text = "0"
             If vError = False Then
                 vError = True
@@ -1232,7 +1232,7 @@ Partial Public Class J07021FZ画
             J001524.Text = String.Format("{0:###,###,###,##0}", CDec(J001524.Text))
         End If
         J001624.Text = StrConv(J001624.Text, vbNarrow)
-        If Not IsNumeric(J001624.Text) Then
+        If Not Decimal.TryParse(J001624.Text, Nothing) Then
             J001624.Text = "0"
             If vError = False Then
                 vError = True
@@ -1242,7 +1242,7 @@ Partial Public Class J07021FZ画
             J001624.Text = String.Format("{0:###,###,###,##0}", CDec(J001624.Text))
         End If
         J001125.Text = StrConv(J001125.Text, vbNarrow)
-        If Not IsNumeric(J001125.Text) Then
+        If Not Decimal.TryParse(J001125.Text, Nothing) Then
             J001125.Text = "0"
             If vError = False Then
                 vError = True
@@ -1252,7 +1252,7 @@ Partial Public Class J07021FZ画
             J001125.Text = String.Format("{0:###,###,###,##0}", CDec(J001125.Text))
         End If
         J001225.Text = StrConv(J001225.Text, vbNarrow)
-        If Not IsNumeric(J001225.Text) Then
+        If Not Decimal.TryParse(J001225.Text, Nothing) Then
             J001225.Text = "0"
             If vError = False Then
                 vError = True
@@ -1262,7 +1262,7 @@ Partial Public Class J07021FZ画
             J001225.Text = String.Format("{0:###,###,###,##0}", CDec(J001225.Text))
         End If
         J001425.Text = StrConv(J001425.Text, vbNarrow)
-        If Not IsNumeric(J001425.Text) Then
+        If Not Decimal.TryParse(J001425.Text, Nothing) Then
             J001425.Text = "0"
             If vError = False Then
                 vError = True
@@ -1272,7 +1272,7 @@ Partial Public Class J07021FZ画
             J001425.Text = String.Format("{0:###,###,###,##0}", CDec(J001425.Text))
         End If
         J001525.Text = StrConv(J001525.Text, vbNarrow)
-        If Not IsNumeric(J001525.Text) Then
+        If Not Decimal.TryParse(J001525.Text, Nothing) Then
             J001525.Text = "0"
             If vError = False Then
                 vError = True
@@ -1282,7 +1282,7 @@ Partial Public Class J07021FZ画
             J001525.Text = String.Format("{0:###,###,###,##0}", CDec(J001525.Text))
         End If
         J001625.Text = StrConv(J001625.Text, vbNarrow)
-        If Not IsNumeric(J001625.Text) Then
+        If Not Decimal.TryParse(J001625.Text, Nothing) Then
             J001625.Text = "0"
             If vError = False Then
                 vError = True
@@ -1292,7 +1292,7 @@ Partial Public Class J07021FZ画
             J001625.Text = String.Format("{0:###,###,###,##0}", CDec(J001625.Text))
         End If
         J001126.Text = StrConv(J001126.Text, vbNarrow)
-        If Not IsNumeric(J001126.Text) Then
+        If Not Decimal.TryParse(J001126.Text, Nothing) Then
             J001126.Text = "0"
             If vError = False Then
                 vError = True
@@ -1302,7 +1302,7 @@ Partial Public Class J07021FZ画
             J001126.Text = String.Format("{0:###,###,###,##0}", CDec(J001126.Text))
         End If
         J001226.Text = StrConv(J001226.Text, vbNarrow)
-        If Not IsNumeric(J001226.Text) Then
+        If Not Decimal.TryParse(J001226.Text, Nothing) Then
             J001226.Text = "0"
             If vError = False Then
                 vError = True
@@ -1312,7 +1312,7 @@ Partial Public Class J07021FZ画
             J001226.Text = String.Format("{0:###,###,###,##0}", CDec(J001226.Text))
         End If
         J001426.Text = StrConv(J001426.Text, vbNarrow)
-        If Not IsNumeric(J001426.Text) Then
+        If Not Decimal.TryParse(J001426.Text, Nothing) Then
             J001426.Text = "0"
             If vError = False Then
                 vError = True
@@ -1322,7 +1322,7 @@ Partial Public Class J07021FZ画
             J001426.Text = String.Format("{0:###,###,###,##0}", CDec(J001426.Text))
         End If
         J001526.Text = StrConv(J001526.Text, vbNarrow)
-        If Not IsNumeric(J001526.Text) Then
+        If Not Decimal.TryParse(J001526.Text, Nothing) Then
             J001526.Text = "0"
             If vError = False Then
                 vError = True
@@ -1332,7 +1332,7 @@ Partial Public Class J07021FZ画
             J001526.Text = String.Format("{0:###,###,###,##0}", CDec(J001526.Text))
         End If
         J001626.Text = StrConv(J001626.Text, vbNarrow)
-        If Not IsNumeric(J001626.Text) Then
+        If Not Decimal.TryParse(J001626.Text, Nothing) Then
             J001626.Text = "0"
             If vError = False Then
                 vError = True
@@ -1342,7 +1342,7 @@ Partial Public Class J07021FZ画
             J001626.Text = String.Format("{0:###,###,###,##0}", CDec(J001626.Text))
         End If
         J001127.Text = StrConv(J001127.Text, vbNarrow)
-        If Not IsNumeric(J001127.Text) Then
+        If Not Decimal.TryParse(J001127.Text, Nothing) Then
             J001127.Text = "0"
             If vError = False Then
                 vError = True
@@ -1352,7 +1352,7 @@ Partial Public Class J07021FZ画
             J001127.Text = String.Format("{0:###,###,###,##0}", CDec(J001127.Text))
         End If
         J001227.Text = StrConv(J001227.Text, vbNarrow)
-        If Not IsNumeric(J001227.Text) Then
+        If Not Decimal.TryParse(J001227.Text, Nothing) Then
             J001227.Text = "0"
             If vError = False Then
                 vError = True
@@ -1362,7 +1362,7 @@ Partial Public Class J07021FZ画
             J001227.Text = String.Format("{0:###,###,###,##0}", CDec(J001227.Text))
         End If
         J001427.Text = StrConv(J001427.Text, vbNarrow)
-        If Not IsNumeric(J001427.Text) Then
+        If Not Decimal.TryParse(J001427.Text, Nothing) Then
             J001427.Text = "0"
             If vError = False Then
                 vError = True
@@ -1372,7 +1372,7 @@ Partial Public Class J07021FZ画
             J001427.Text = String.Format("{0:###,###,###,##0}", CDec(J001427.Text))
         End If
         J001527.Text = StrConv(J001527.Text, vbNarrow)
-        If Not IsNumeric(J001527.Text) Then
+        If Not Decimal.TryParse(J001527.Text, Nothing) Then
             J001527.Text = "0"
             If vError = False Then
                 vError = True
@@ -1382,7 +1382,7 @@ Partial Public Class J07021FZ画
             J001527.Text = String.Format("{0:###,###,###,##0}", CDec(J001527.Text))
         End If
         J001627.Text = StrConv(J001627.Text, vbNarrow)
-        If Not IsNumeric(J001627.Text) Then
+        If Not Decimal.TryParse(J001627.Text, Nothing) Then
             J001627.Text = "0"
             If vError = False Then
                 vError = True
@@ -1392,7 +1392,7 @@ Partial Public Class J07021FZ画
             J001627.Text = String.Format("{0:###,###,###,##0}", CDec(J001627.Text))
         End If
         J001128.Text = StrConv(J001128.Text, vbNarrow)
-        If Not IsNumeric(J001128.Text) Then
+        If Not Decimal.TryParse(J001128.Text, Nothing) Then
             J001128.Text = "0"
             If vError = False Then
                 vError = True
@@ -1402,7 +1402,7 @@ Partial Public Class J07021FZ画
             J001128.Text = String.Format("{0:###,###,###,##0}", CDec(J001128.Text))
         End If
         J001228.Text = StrConv(J001228.Text, vbNarrow)
-        If Not IsNumeric(J001228.Text) Then
+        If Not Decimal.TryParse(J001228.Text, Nothing) Then
             J001228.Text = "0"
             If vError = False Then
                 vError = True
@@ -1412,7 +1412,7 @@ Partial Public Class J07021FZ画
             J001228.Text = String.Format("{0:###,###,###,##0}", CDec(J001228.Text))
         End If
         J001428.Text = StrConv(J001428.Text, vbNarrow)
-        If Not IsNumeric(J001428.Text) Then
+        If Not Decimal.TryParse(J001428.Text, Nothing) Then
             J001428.Text = "0"
             If vError = False Then
                 vError = True
@@ -1422,7 +1422,7 @@ Partial Public Class J07021FZ画
             J001428.Text = String.Format("{0:###,###,###,##0}", CDec(J001428.Text))
         End If
         J001528.Text = StrConv(J001528.Text, vbNarrow)
-        If Not IsNumeric(J001528.Text) Then
+        If Not Decimal.TryParse(J001528.Text, Nothing) Then
             J001528.Text = "0"
             If vError = False Then
                 vError = True
@@ -1432,7 +1432,7 @@ Partial Public Class J07021FZ画
             J001528.Text = String.Format("{0:###,###,###,##0}", CDec(J001528.Text))
         End If
         J001628.Text = StrConv(J001628.Text, vbNarrow)
-        If Not IsNumeric(J001628.Text) Then
+        If Not Decimal.TryParse(J001628.Text, Nothing) Then
             J001628.Text = "0"
             If vError = False Then
                 vError = True
@@ -1442,7 +1442,7 @@ Partial Public Class J07021FZ画
             J001628.Text = String.Format("{0:###,###,###,##0}", CDec(J001628.Text))
         End If
         J001129.Text = StrConv(J001129.Text, vbNarrow)
-        If Not IsNumeric(J001129.Text) Then
+        If Not Decimal.TryParse(J001129.Text, Nothing) Then
             J001129.Text = "0"
             If vError = False Then
                 vError = True
@@ -1452,7 +1452,7 @@ Partial Public Class J07021FZ画
             J001129.Text = String.Format("{0:###,###,###,##0}", CDec(J001129.Text))
         End If
         J001229.Text = StrConv(J001229.Text, vbNarrow)
-        If Not IsNumeric(J001229.Text) Then
+        If Not Decimal.TryParse(J001229.Text, Nothing) Then
             J001229.Text = "0"
             If vError = False Then
                 vError = True
@@ -1462,7 +1462,7 @@ Partial Public Class J07021FZ画
             J001229.Text = String.Format("{0:###,###,###,##0}", CDec(J001229.Text))
         End If
         J001429.Text = StrConv(J001429.Text, vbNarrow)
-        If Not IsNumeric(J001429.Text) Then
+        If Not Decimal.TryParse(J001429.Text, Nothing) Then
             J001429.Text = "0"
             If vError = False Then
                 vError = True
@@ -1472,7 +1472,7 @@ Partial Public Class J07021FZ画
             J001429.Text = String.Format("{0:###,###,###,##0}", CDec(J001429.Text))
         End If
         J001529.Text = StrConv(J001529.Text, vbNarrow)
-        If Not IsNumeric(J001529.Text) Then
+        If Not Decimal.TryParse(J001529.Text, Nothing) Then
             J001529.Text = "0"
             If vError = False Then
                 vError = True
@@ -1484,7 +1484,7 @@ Partial Public Class J07021FZ画
         ' From here to the next block, the nn = 29 and nn = 30 groups are the last ones to include
         ' a J0016nn field.
         J001629.Text = StrConv(J001629.Text, vbNarrow)
-        If Not IsNumeric(J001629.Text) Then
+        If Not Decimal.TryParse(J001629.Text, Nothing) Then
             J001629.Text = "0"
             If vError = False Then
                 vError = True
@@ -1494,7 +1494,7 @@ Partial Public Class J07021FZ画
             J001629.Text = String.Format("{0:###,###,###,##0}", CDec(J001629.Text))
         End If
         J001130.Text = StrConv(J001130.Text, vbNarrow)
-        If Not IsNumeric(J001130.Text) Then
+        If Not Decimal.TryParse(J001130.Text, Nothing) Then
             J001130.Text = "0"
             If vError = False Then
                 vError = True
@@ -1504,7 +1504,7 @@ Partial Public Class J07021FZ画
             J001130.Text = String.Format("{0:###,###,###,##0}", CDec(J001130.Text))
         End If
         J001230.Text = StrConv(J001230.Text, vbNarrow)
-        If Not IsNumeric(J001230.Text) Then
+        If Not Decimal.TryParse(J001230.Text, Nothing) Then
             J001230.Text = "0"
             If vError = False Then
                 vError = True
@@ -1514,7 +1514,7 @@ Partial Public Class J07021FZ画
             J001230.Text = String.Format("{0:###,###,###,##0}", CDec(J001230.Text))
         End If
         J001430.Text = StrConv(J001430.Text, vbNarrow)
-        If Not IsNumeric(J001430.Text) Then
+        If Not Decimal.TryParse(J001430.Text, Nothing) Then
             J001430.Text = "0"
             If vError = False Then
                 vError = True
@@ -1524,7 +1524,7 @@ Partial Public Class J07021FZ画
             J001430.Text = String.Format("{0:###,###,###,##0}", CDec(J001430.Text))
         End If
         J001530.Text = StrConv(J001530.Text, vbNarrow)
-        If Not IsNumeric(J001530.Text) Then
+        If Not Decimal.TryParse(J001530.Text, Nothing) Then
             J001530.Text = "0"
             If vError = False Then
                 vError = True
@@ -1535,7 +1535,7 @@ Partial Public Class J07021FZ画
         End If
         ' Last J0016nn field. J0016 fields are checked only for nn 01 to 30.
         J001630.Text = StrConv(J001630.Text, vbNarrow)
-        If Not IsNumeric(J001630.Text) Then
+        If Not Decimal.TryParse(J001630.Text, Nothing) Then
             J001630.Text = "0"
             If vError = False Then
                 vError = True
@@ -1547,7 +1547,7 @@ Partial Public Class J07021FZ画
         ' From nn = 31 on, each group has four fields: J0011nn, J0012nn, J0014nn and J0015nn, with
         ' no J0016nn.
         J001131.Text = StrConv(J001131.Text, vbNarrow)
-        If Not IsNumeric(J001131.Text) Then
+        If Not Decimal.TryParse(J001131.Text, Nothing) Then
             J001131.Text = "0"
             If vError = False Then
                 vError = True
@@ -1557,7 +1557,7 @@ Partial Public Class J07021FZ画
             J001131.Text = String.Format("{0:###,###,###,##0}", CDec(J001131.Text))
         End If
         J001231.Text = StrConv(J001231.Text, vbNarrow)
-        If Not IsNumeric(J001231.Text) Then
+        If Not Decimal.TryParse(J001231.Text, Nothing) Then
             J001231.Text = "0"
             If vError = False Then
                 vError = True
@@ -1567,7 +1567,7 @@ Partial Public Class J07021FZ画
             J001231.Text = String.Format("{0:###,###,###,##0}", CDec(J001231.Text))
         End If
         J001431.Text = StrConv(J001431.Text, vbNarrow)
-        If Not IsNumeric(J001431.Text) Then
+        If Not Decimal.TryParse(J001431.Text, Nothing) Then
             J001431.Text = "0"
             If vError = False Then
                 vError = True
@@ -1577,7 +1577,7 @@ Partial Public Class J07021FZ画
             J001431.Text = String.Format("{0:###,###,###,##0}", CDec(J001431.Text))
         End If
         J001531.Text = StrConv(J001531.Text, vbNarrow)
-        If Not IsNumeric(J001531.Text) Then
+        If Not Decimal.TryParse(J001531.Text, Nothing) Then
             J001531.Text = "0"
             If vError = False Then
                 vError = True
@@ -1587,7 +1587,7 @@ Partial Public Class J07021FZ画
             J001531.Text = String.Format("{0:###,###,###,##0}", CDec(J001531.Text))
         End If
         J001132.Text = StrConv(J001132.Text, vbNarrow)
-        If Not IsNumeric(J001132.Text) Then
+        If Not Decimal.TryParse(J001132.Text, Nothing) Then
             J001132.Text = "0"
             If vError = False Then
                 vError = True
@@ -1597,7 +1597,7 @@ Partial Public Class J07021FZ画
             J001132.Text = String.Format("{0:###,###,###,##0}", CDec(J001132.Text))
         End If
         J001232.Text = StrConv(J001232.Text, vbNarrow)
-        If Not IsNumeric(J001232.Text) Then
+        If Not Decimal.TryParse(J001232.Text, Nothing) Then
             J001232.Text = "0"
             If vError = False Then
                 vError = True
@@ -1607,7 +1607,7 @@ Partial Public Class J07021FZ画
             J001232.Text = String.Format("{0:###,###,###,##0}", CDec(J001232.Text))
         End If
         J001432.Text = StrConv(J001432.Text, vbNarrow)
-        If Not IsNumeric(J001432.Text) Then
+        If Not Decimal.TryParse(J001432.Text, Nothing) Then
             J001432.Text = "0"
             If vError = False Then
                 vError = True
@@ -1617,7 +1617,7 @@ Partial Public Class J07021FZ画
             J001432.Text = String.Format("{0:###,###,###,##0}", CDec(J001432.Text))
         End If
         J001532.Text = StrConv(J001532.Text, vbNarrow)
-        If Not IsNumeric(J001532.Text) Then
+        If Not Decimal.TryParse(J001532.Text, Nothing) Then
             J001532.Text = "0"
             If vError = False Then
                 vError = True
@@ -1627,7 +1627,7 @@ Partial Public Class J07021FZ画
             J001532.Text = String.Format("{0:###,###,###,##0}", CDec(J001532.Text))
         End If
         J001133.Text = StrConv(J001133.Text, vbNarrow)
-        If Not IsNumeric(J001133.Text) Then
+        If Not Decimal.TryParse(J001133.Text, Nothing) Then
             J001133.Text = "0"
             If vError = False Then
                 vError = True
@@ -1637,7 +1637,7 @@ Partial Public Class J07021FZ画
             J001133.Text = String.Format("{0:###,###,###,##0}", CDec(J001133.Text))
         End If
         J001233.Text = StrConv(J001233.Text, vbNarrow)
-        If Not IsNumeric(J001233.Text) Then
+        If Not Decimal.TryParse(J001233.Text, Nothing) Then
             J001233.Text = "0"
             If vError = False Then
                 vError = True
@@ -1647,7 +1647,7 @@ Partial Public Class J07021FZ画
             J001233.Text = String.Format("{0:###,###,###,##0}", CDec(J001233.Text))
         End If
         J001433.Text = StrConv(J001433.Text, vbNarrow)
-        If Not IsNumeric(J001433.Text) Then
+        If Not Decimal.TryParse(J001433.Text, Nothing) Then
             J001433.Text = "0"
             If vError = False Then
                 vError = True
@@ -1657,7 +1657,7 @@ Partial Public Class J07021FZ画
             J001433.Text = String.Format("{0:###,###,###,##0}", CDec(J001433.Text))
         End If
         J001533.Text = StrConv(J001533.Text, vbNarrow)
-        If Not IsNumeric(J001533.Text) Then
+        If Not Decimal.TryParse(J001533.Text, Nothing) Then
             J001533.Text = "0"
             If vError = False Then
                 vError = True
@@ -1667,7 +1667,7 @@ Partial Public Class J07021FZ画
             J001533.Text = String.Format("{0:###,###,###,##0}", CDec(J001533.Text))
         End If
         J001134.Text = StrConv(J001134.Text, vbNarrow)
-        If Not IsNumeric(J001134.Text) Then
+        If Not Decimal.TryParse(J001134.Text, Nothing) Then
             J001134.Text = "0"
             If vError = False Then
                 vError = True
@@ -1677,7 +1677,7 @@ Partial Public Class J07021FZ画
             J001134.Text = String.Format("{0:###,###,###,##0}", CDec(J001134.Text))
         End If
         J001234.Text = StrConv(J001234.Text, vbNarrow)
-        If Not IsNumeric(J001234.Text) Then
+        If Not Decimal.TryParse(J001234.Text, Nothing) Then
             J001234.Text = "0"
             If vError = False Then
                 vError = True
@@ -1687,7 +1687,7 @@ Partial Public Class J07021FZ画
             J001234.Text = String.Format("{0:###,###,###,##0}", CDec(J001234.Text))
         End If
         J001434.Text = StrConv(J001434.Text, vbNarrow)
-        If Not IsNumeric(J001434.Text) Then
+        If Not Decimal.TryParse(J001434.Text, Nothing) Then
             J001434.Text = "0"
             If vError = False Then
                 vError = True
@@ -1697,7 +1697,7 @@ Partial Public Class J07021FZ画
             J001434.Text = String.Format("{0:###,###,###,##0}", CDec(J001434.Text))
         End If
         J001534.Text = StrConv(J001534.Text, vbNarrow)
-        If Not IsNumeric(J001534.Text) Then
+        If Not Decimal.TryParse(J001534.Text, Nothing) Then
             J001534.Text = "0"
             If vError = False Then
                 vError = True
@@ -1707,7 +1707,7 @@ Partial Public Class J07021FZ画
             J001534.Text = String.Format("{0:###,###,###,##0}", CDec(J001534.Text))
         End If
         J001135.Text = StrConv(J001135.Text, vbNarrow)
-        If Not IsNumeric(J001135.Text) Then
+        If Not Decimal.TryParse(J001135.Text, Nothing) Then
             J001135.Text = "0"
             If vError = False Then
                 vError = True
@@ -1717,7 +1717,7 @@ Partial Public Class J07021FZ画
             J001135.Text = String.Format("{0:###,###,###,##0}", CDec(J001135.Text))
         End If
         J001235.Text = StrConv(J001235.Text, vbNarrow)
-        If Not IsNumeric(J001235.Text) Then
+        If Not Decimal.TryParse(J001235.Text, Nothing) Then
             J001235.Text = "0"
             If vError = False Then
                 vError = True
@@ -1727,7 +1727,7 @@ Partial Public Class J07021FZ画
             J001235.Text = String.Format("{0:###,###,###,##0}", CDec(J001235.Text))
         End If
         J001435.Text = StrConv(J001435.Text, vbNarrow)
-        If Not IsNumeric(J001435.Text) Then
+        If Not Decimal.TryParse(J001435.Text, Nothing) Then
             J001435.Text = "0"
             If vError = False Then
                 vError = True
@@ -1737,7 +1737,7 @@ Partial Public Class J07021FZ画
             J001435.Text = String.Format("{0:###,###,###,##0}", CDec(J001435.Text))
         End If
         J001535.Text = StrConv(J001535.Text, vbNarrow)
-        If Not IsNumeric(J001535.Text) Then
+        If Not Decimal.TryParse(J001535.Text, Nothing) Then
             J001535.Text = "0"
             If vError = False Then
                 vError = True
@@ -1747,7 +1747,7 @@ Partial Public Class J07021FZ画
             J001535.Text = String.Format("{0:###,###,###,##0}", CDec(J001535.Text))
         End If
         J001136.Text = StrConv(J001136.Text, vbNarrow)
-        If Not IsNumeric(J001136.Text) Then
+        If Not Decimal.TryParse(J001136.Text, Nothing) Then
             J001136.Text = "0"
             If vError = False Then
                 vError = True
@@ -1757,7 +1757,7 @@ Partial Public Class J07021FZ画
             J001136.Text = String.Format("{0:###,###,###,##0}", CDec(J001136.Text))
         End If
         J001236.Text = StrConv(J001236.Text, vbNarrow)
-        If Not IsNumeric(J001236.Text) Then
+        If Not Decimal.TryParse(J001236.Text, Nothing) Then
             J001236.Text = "0"
             If vError = False Then
                 vError = True
@@ -1767,7 +1767,7 @@ Partial Public Class J07021FZ画
             J001236.Text = String.Format("{0:###,###,###,##0}", CDec(J001236.Text))
         End If
         J001436.Text = StrConv(J001436.Text, vbNarrow)
-        If Not IsNumeric(J001436.Text) Then
+        If Not Decimal.TryParse(J001436.Text, Nothing) Then
             J001436.Text = "0"
             If vError = False Then
                 vError = True
@@ -1777,7 +1777,7 @@ Partial Public Class J07021FZ画
             J001436.Text = String.Format("{0:###,###,###,##0}", CDec(J001436.Text))
         End If
         J001536.Text = StrConv(J001536.Text, vbNarrow)
-        If Not IsNumeric(J001536.Text) Then
+        If Not Decimal.TryParse(J001536.Text, Nothing) Then
             J001536.Text = "0"
             If vError = False Then
                 vError = True
@@ -1787,7 +1787,7 @@ Partial Public Class J07021FZ画
             J001536.Text = String.Format("{0:###,###,###,##0}", CDec(J001536.Text))
         End If
         J001137.Text = StrConv(J001137.Text, vbNarrow)
-        If Not IsNumeric(J001137.Text) Then
+        If Not Decimal.TryParse(J001137.Text, Nothing) Then
             J001137.Text = "0"
             If vError = False Then
                 vError = True
@@ -1797,7 +1797,7 @@ Partial Public Class J07021FZ画
             J001137.Text = String.Format("{0:###,###,###,##0}", CDec(J001137.Text))
         End If
         J001237.Text = StrConv(J001237.Text, vbNarrow)
-        If Not IsNumeric(J001237.Text) Then
+        If Not Decimal.TryParse(J001237.Text, Nothing) Then
             J001237.Text = "0"
             If vError = False Then
                 vError = True
@@ -1807,7 +1807,7 @@ Partial Public Class J07021FZ画
             J001237.Text = String.Format("{0:###,###,###,##0}", CDec(J001237.Text))
         End If
         J001437.Text = StrConv(J001437.Text, vbNarrow)
-        If Not IsNumeric(J001437.Text) Then
+        If Not Decimal.TryParse(J001437.Text, Nothing) Then
             J001437.Text = "0"
             If vError = False Then
                 vError = True
@@ -1817,7 +1817,7 @@ Partial Public Class J07021FZ画
             J001437.Text = String.Format("{0:###,###,###,##0}", CDec(J001437.Text))
         End If
         J001537.Text = StrConv(J001537.Text, vbNarrow)
-        If Not IsNumeric(J001537.Text) Then
+        If Not Decimal.TryParse(J001537.Text, Nothing) Then
             J001537.Text = "0"
             If vError = False Then
                 vError = True
@@ -1827,7 +1827,7 @@ Partial Public Class J07021FZ画
             J001537.Text = String.Format("{0:###,###,###,##0}", CDec(J001537.Text))
         End If
         J001138.Text = StrConv(J001138.Text, vbNarrow)
-        If Not IsNumeric(J001138.Text) Then
+        If Not Decimal.TryParse(J001138.Text, Nothing) Then
             J001138.Text = "0"
             If vError = False Then
                 vError = True
@@ -1837,7 +1837,7 @@ Partial Public Class J07021FZ画
             J001138.Text = String.Format("{0:###,###,###,##0}", CDec(J001138.Text))
         End If
         J001238.Text = StrConv(J001238.Text, vbNarrow)
-        If Not IsNumeric(J001238.Text) Then
+        If Not Decimal.TryParse(J001238.Text, Nothing) Then
             J001238.Text = "0"
             If vError = False Then
                 vError = True
@@ -1847,7 +1847,7 @@ Partial Public Class J07021FZ画
             J001238.Text = String.Format("{0:###,###,###,##0}", CDec(J001238.Text))
         End If
         J001438.Text = StrConv(J001438.Text, vbNarrow)
-        If Not IsNumeric(J001438.Text) Then
+        If Not Decimal.TryParse(J001438.Text, Nothing) Then
             J001438.Text = "0"
             If vError = False Then
                 vError = True
@@ -1857,7 +1857,7 @@ Partial Public Class J07021FZ画
             J001438.Text = String.Format("{0:###,###,###,##0}", CDec(J001438.Text))
         End If
         J001538.Text = StrConv(J001538.Text, vbNarrow)
-        If Not IsNumeric(J001538.Text) Then
+        If Not Decimal.TryParse(J001538.Text, Nothing) Then
             J001538.Text = "0"
             If vError = False Then
                 vError = True
@@ -1867,7 +1867,7 @@ Partial Public Class J07021FZ画
             J001538.Text = String.Format("{0:###,###,###,##0}", CDec(J001538.Text))
         End If
         J001139.Text = StrConv(J001139.Text, vbNarrow)
-        If Not IsNumeric(J001139.Text) Then
+        If Not Decimal.TryParse(J001139.Text, Nothing) Then
             J001139.Text = "0"
             If vError = False Then
                 vError = True
@@ -1877,7 +1877,7 @@ Partial Public Class J07021FZ画
             J001139.Text = String.Format("{0:###,###,###,##0}", CDec(J001139.Text))
         End If
         J001239.Text = StrConv(J001239.Text, vbNarrow)
-        If Not IsNumeric(J001239.Text) Then
+        If Not Decimal.TryParse(J001239.Text, Nothing) Then
             J001239.Text = "0"
             If vError = False Then
                 vError = True
@@ -1887,7 +1887,7 @@ Partial Public Class J07021FZ画
             J001239.Text = String.Format("{0:###,###,###,##0}", CDec(J001239.Text))
         End If
         J001439.Text = StrConv(J001439.Text, vbNarrow)
-        If Not IsNumeric(J001439.Text) Then
+        If Not Decimal.TryParse(J001439.Text, Nothing) Then
             J001439.Text = "0"
             If vError = False Then
                 vError = True
@@ -1897,7 +1897,7 @@ Partial Public Class J07021FZ画
             J001439.Text = String.Format("{0:###,###,###,##0}", CDec(J001439.Text))
         End If
         J001539.Text = StrConv(J001539.Text, vbNarrow)
-        If Not IsNumeric(J001539.Text) Then
+        If Not Decimal.TryParse(J001539.Text, Nothing) Then
             J001539.Text = "0"
             If vError = False Then
                 vError = True
@@ -1907,7 +1907,7 @@ Partial Public Class J07021FZ画
             J001539.Text = String.Format("{0:###,###,###,##0}", CDec(J001539.Text))
         End If
         J001140.Text = StrConv(J001140.Text, vbNarrow)
-        If Not IsNumeric(J001140.Text) Then
+        If Not Decimal.TryParse(J001140.Text, Nothing) Then
             J001140.Text = "0"
             If vError = False Then
                 vError = True
@@ -1917,7 +1917,7 @@ Partial Public Class J07021FZ画
             J001140.Text = String.Format("{0:###,###,###,##0}", CDec(J001140.Text))
         End If
         J001240.Text = StrConv(J001240.Text, vbNarrow)
-        If Not IsNumeric(J001240.Text) Then
+        If Not Decimal.TryParse(J001240.Text, Nothing) Then
             J001240.Text = "0"
             If vError = False Then
                 vError = True
@@ -1927,7 +1927,7 @@ Partial Public Class J07021FZ画
             J001240.Text = String.Format("{0:###,###,###,##0}", CDec(J001240.Text))
         End If
         J001440.Text = StrConv(J001440.Text, vbNarrow)
-        If Not IsNumeric(J001440.Text) Then
+        If Not Decimal.TryParse(J001440.Text, Nothing) Then
             J001440.Text = "0"
             If vError = False Then
                 vError = True
@@ -1937,7 +1937,7 @@ Partial Public Class J07021FZ画
             J001440.Text = String.Format("{0:###,###,###,##0}", CDec(J001440.Text))
         End If
         J001540.Text = StrConv(J001540.Text, vbNarrow)
-        If Not IsNumeric(J001540.Text) Then
+        If Not Decimal.TryParse(J001540.Text, Nothing) Then
             J001540.Text = "0"
             If vError = False Then
                 vError = True
@@ -1947,7 +1947,7 @@ Partial Public Class J07021FZ画
             J001540.Text = String.Format("{0:###,###,###,##0}", CDec(J001540.Text))
         End If
         J001141.Text = StrConv(J001141.Text, vbNarrow)
-        If Not IsNumeric(J001141.Text) Then
+        If Not Decimal.TryParse(J001141.Text, Nothing) Then
             J001141.Text = "0"
             If vError = False Then
                 vError = True
@@ -1957,7 +1957,7 @@ Partial Public Class J07021FZ画
             J001141.Text = String.Format("{0:###,###,###,##0}", CDec(J001141.Text))
         End If
         J001241.Text = StrConv(J001241.Text, vbNarrow)
-        If Not IsNumeric(J001241.Text) Then
+        If Not Decimal.TryParse(J001241.Text, Nothing) Then
             J001241.Text = "0"
             If vError = False Then
                 vError = True
@@ -1967,7 +1967,7 @@ Partial Public Class J07021FZ画
             J001241.Text = String.Format("{0:###,###,###,##0}", CDec(J001241.Text))
         End If
         J001441.Text = StrConv(J001441.Text, vbNarrow)
-        If Not IsNumeric(J001441.Text) Then
+        If Not Decimal.TryParse(J001441.Text, Nothing) Then
             J001441.Text = "0"
             If vError = False Then
                 vError = True
@@ -1977,7 +1977,7 @@ Partial Public Class J07021FZ画
             J001441.Text = String.Format("{0:###,###,###,##0}", CDec(J001441.Text))
         End If
         J001541.Text = StrConv(J001541.Text, vbNarrow)
-        If Not IsNumeric(J001541.Text) Then
+        If Not Decimal.TryParse(J001541.Text, Nothing) Then
             J001541.Text = "0"
             If vError = False Then
                 vError = True
@@ -1987,7 +1987,7 @@ Partial Public Class J07021FZ画
             J001541.Text = String.Format("{0:###,###,###,##0}", CDec(J001541.Text))
         End If
         J001142.Text = StrConv(J001142.Text, vbNarrow)
-        If Not IsNumeric(J001142.Text) Then
+        If Not Decimal.TryParse(J001142.Text, Nothing) Then
             J001142.Text = "0"
             If vError = False Then
                 vError = True
@@ -1997,7 +1997,7 @@ Partial Public Class J07021FZ画
             J001142.Text = String.Format("{0:###,###,###,##0}", CDec(J001142.Text))
         End If
         J001242.Text = StrConv(J001242.Text, vbNarrow)
-        If Not IsNumeric(J001242.Text) Then
+        If Not Decimal.TryParse(J001242.Text, Nothing) Then
             J001242.Text = "0"
             If vError = False Then
                 vError = True
@@ -2007,7 +2007,7 @@ Partial Public Class J07021FZ画
             J001242.Text = String.Format("{0:###,###,###,##0}", CDec(J001242.Text))
         End If
         J001442.Text = StrConv(J001442.Text, vbNarrow)
-        If Not IsNumeric(J001442.Text) Then
+        If Not Decimal.TryParse(J001442.Text, Nothing) Then
             J001442.Text = "0"
             If vError = False Then
                 vError = True
@@ -2017,7 +2017,7 @@ Partial Public Class J07021FZ画
             J001442.Text = String.Format("{0:###,###,###,##0}", CDec(J001442.Text))
         End If
         J001542.Text = StrConv(J001542.Text, vbNarrow)
-        If Not IsNumeric(J001542.Text) Then
+        If Not Decimal.TryParse(J001542.Text, Nothing) Then
             J001542.Text = "0"
             If vError = False Then
                 vError = True
@@ -2027,7 +2027,7 @@ Partial Public Class J07021FZ画
             J001542.Text = String.Format("{0:###,###,###,##0}", CDec(J001542.Text))
         End If
         J001143.Text = StrConv(J001143.Text, vbNarrow)
-        If Not IsNumeric(J001143.Text) Then
+        If Not Decimal.TryParse(J001143.Text, Nothing) Then
             J001143.Text = "0"
             If vError = False Then
                 vError = True
@@ -2037,7 +2037,7 @@ Partial Public Class J07021FZ画
             J001143.Text = String.Format("{0:###,###,###,##0}", CDec(J001143.Text))
         End If
         J001243.Text = StrConv(J001243.Text, vbNarrow)
-        If Not IsNumeric(J001243.Text) Then
+        If Not Decimal.TryParse(J001243.Text, Nothing) Then
             J001243.Text = "0"
             If vError = False Then
                 vError = True
@@ -2047,7 +2047,7 @@ Partial Public Class J07021FZ画
             J001243.Text = String.Format("{0:###,###,###,##0}", CDec(J001243.Text))
         End If
         J001443.Text = StrConv(J001443.Text, vbNarrow)
-        If Not IsNumeric(J001443.Text) Then
+        If Not Decimal.TryParse(J001443.Text, Nothing) Then
             J001443.Text = "0"
             If vError = False Then
                 vError = True
@@ -2057,7 +2057,7 @@ Partial Public Class J07021FZ画
             J001443.Text = String.Format("{0:###,###,###,##0}", CDec(J001443.Text))
         End If
         J001543.Text = StrConv(J001543.Text, vbNarrow)
-        If Not IsNumeric(J001543.Text) Then
+        If Not Decimal.TryParse(J001543.Text, Nothing) Then
             J001543.Text = "0"
             If vError = False Then
                 vError = True
@@ -2067,7 +2067,7 @@ Partial Public Class J07021FZ画
             J001543.Text = String.Format("{0:###,###,###,##0}", CDec(J001543.Text))
         End If
         J001144.Text = StrConv(J001144.Text, vbNarrow)
-        If Not IsNumeric(J001144.Text) Then
+        If Not Decimal.TryParse(J001144.Text, Nothing) Then
             J001144.Text = "0"
             If vError = False Then
                 vError = True
@@ -2077,7 +2077,7 @@ Partial Public Class J07021FZ画
             J001144.Text = String.Format("{0:###,###,###,##0}", CDec(J001144.Text))
         End If
         J001244.Text = StrConv(J001244.Text, vbNarrow)
-        If Not IsNumeric(J001244.Text) Then
+        If Not Decimal.TryParse(J001244.Text, Nothing) Then
             J001244.Text = "0"
             If vError = False Then
                 vError = True
@@ -2087,7 +2087,7 @@ Partial Public Class J07021FZ画
             J001244.Text = String.Format("{0:###,###,###,##0}", CDec(J001244.Text))
         End If
         J001444.Text = StrConv(J001444.Text, vbNarrow)
-        If Not IsNumeric(J001444.Text) Then
+        If Not Decimal.TryParse(J001444.Text, Nothing) Then
             J001444.Text = "0"
             If vError = False Then
                 vError = True
@@ -2097,7 +2097,7 @@ Partial Public Class J07021FZ画
             J001444.Text = String.Format("{0:###,###,###,##0}", CDec(J001444.Text))
         End If
         J001544.Text = StrConv(J001544.Text, vbNarrow)
-        If Not IsNumeric(J001544.Text) Then
+        If Not Decimal.TryParse(J001544.Text, Nothing) Then
             J001544.Text = "0"
             If vError = False Then
                 vError = True
@@ -2107,7 +2107,7 @@ Partial Public Class J07021FZ画
             J001544.Text = String.Format("{0:###,###,###,##0}", CDec(J001544.Text))
         End If
         J001145.Text = StrConv(J001145.Text, vbNarrow)
-        If Not IsNumeric(J001145.Text) Then
+        If Not Decimal.TryParse(J001145.Text, Nothing) Then
             J001145.Text = "0"
             If vError = False Then
                 vError = True
@@ -2117,7 +2117,7 @@ Partial Public Class J07021FZ画
             J001145.Text = String.Format("{0:###,###,###,##0}", CDec(J001145.Text))
         End If
         J001245.Text = StrConv(J001245.Text, vbNarrow)
-        If Not IsNumeric(J001245.Text) Then
+        If Not Decimal.TryParse(J001245.Text, Nothing) Then
             J001245.Text = "0"
             If vError = False Then
                 vError = True
@@ -2127,7 +2127,7 @@ Partial Public Class J07021FZ画
             J001245.Text = String.Format("{0:###,###,###,##0}", CDec(J001245.Text))
         End If
         J001445.Text = StrConv(J001445.Text, vbNarrow)
-        If Not IsNumeric(J001445.Text) Then
+        If Not Decimal.TryParse(J001445.Text, Nothing) Then
             J001445.Text = "0"
             If vError = False Then
                 vError = True
@@ -2137,7 +2137,7 @@ Partial Public Class J07021FZ画
             J001445.Text = String.Format("{0:###,###,###,##0}", CDec(J001445.Text))
         End If
         J001545.Text = StrConv(J001545.Text, vbNarrow)
-        If Not IsNumeric(J001545.Text) Then
+        If Not Decimal.TryParse(J001545.Text, Nothing) Then
             J001545.Text = "0"
             If vError = False Then
                 vError = True
@@ -2147,7 +2147,7 @@ Partial Public Class J07021FZ画
             J001545.Text = String.Format("{0:###,###,###,##0}", CDec(J001545.Text))
         End If
         J001146.Text = StrConv(J001146.Text, vbNarrow)
-        If Not IsNumeric(J001146.Text) Then
+        If Not Decimal.TryParse(J001146.Text, Nothing) Then
             J001146.Text = "0"
             If vError = False Then
                 vError = True
@@ -2157,7 +2157,7 @@ Partial Public Class J07021FZ画
             J001146.Text = String.Format("{0:###,###,###,##0}", CDec(J001146.Text))
         End If
         J001246.Text = StrConv(J001246.Text, vbNarrow)
-        If Not IsNumeric(J001246.Text) Then
+        If Not Decimal.TryParse(J001246.Text, Nothing) Then
             J001246.Text = "0"
             If vError = False Then
                 vError = True
@@ -2167,7 +2167,7 @@ Partial Public Class J07021FZ画
             J001246.Text = String.Format("{0:###,###,###,##0}", CDec(J001246.Text))
         End If
         J001446.Text = StrConv(J001446.Text, vbNarrow)
-        If Not IsNumeric(J001446.Text) Then
+        If Not Decimal.TryParse(J001446.Text, Nothing) Then
             J001446.Text = "0"
             If vError = False Then
                 vError = True
@@ -2177,7 +2177,7 @@ Partial Public Class J07021FZ画
             J001446.Text = String.Format("{0:###,###,###,##0}", CDec(J001446.Text))
         End If
         J001546.Text = StrConv(J001546.Text, vbNarrow)
-        If Not IsNumeric(J001546.Text) Then
+        If Not Decimal.TryParse(J001546.Text, Nothing) Then
             J001546.Text = "0"
             If vError = False Then
                 vError = True
@@ -2187,7 +2187,7 @@ Partial Public Class J07021FZ画
             J001546.Text = String.Format("{0:###,###,###,##0}", CDec(J001546.Text))
         End If
         J001147.Text = StrConv(J001147.Text, vbNarrow)
-        If Not IsNumeric(J001147.Text) Then
+        If Not Decimal.TryParse(J001147.Text, Nothing) Then
             J001147.Text = "0"
             If vError = False Then
                 vError = True
@@ -2197,7 +2197,7 @@ Partial Public Class J07021FZ画
             J001147.Text = String.Format("{0:###,###,###,##0}", CDec(J001147.Text))
         End If
         J001247.Text = StrConv(J001247.Text, vbNarrow)
-        If Not IsNumeric(J001247.Text) Then
+        If Not Decimal.TryParse(J001247.Text, Nothing) Then
             J001247.Text = "0"
             If vError = False Then
                 vError = True
@@ -2207,7 +2207,7 @@ Partial Public Class J07021FZ画
             J001247.Text = String.Format("{0:###,###,###,##0}", CDec(J001247.Text))
         End If
         J001447.Text = StrConv(J001447.Text, vbNarrow)
-        If Not IsNumeric(J001447.Text) Then
+        If Not Decimal.TryParse(J001447.Text, Nothing) Then
             J001447.Text = "0"
             If vError = False Then
                 vError = True
@@ -2217,7 +2217,7 @@ Partial Public Class J07021FZ画
             J001447.Text = String.Format("{0:###,###,###,##0}", CDec(J001447.Text))
         End If
         J001547.Text = StrConv(J001547.Text, vbNarrow)
-        If Not IsNumeric(J001547.Text) Then
+        If Not Decimal.TryParse(J001547.Text, Nothing) Then
             J001547.Text = "0"
             If vError = False Then
                 vError = True
@@ -2227,7 +2227,7 @@ Partial Public Class J07021FZ画
             J001547.Text = String.Format("{0:###,###,###,##0}", CDec(J001547.Text))
         End If
         J001148.Text = StrConv(J001148.Text, vbNarrow)
-        If Not IsNumeric(J001148.Text) Then
+        If Not Decimal.TryParse(J001148.Text, Nothing) Then
             J001148.Text = "0"
             If vError = False Then
                 vError = True
@@ -2237,7 +2237,7 @@ Partial Public Class J07021FZ画
             J001148.Text = String.Format("{0:###,###,###,##0}", CDec(J001148.Text))
         End If
         J001248.Text = StrConv(J001248.Text, vbNarrow)
-        If Not IsNumeric(J001248.Text) Then
+        If Not Decimal.TryParse(J001248.Text, Nothing) Then
             J001248.Text = "0"
             If vError = False Then
                 vError = True
@@ -2247,7 +2247,7 @@ Partial Public Class J07021FZ画
             J001248.Text = String.Format("{0:###,###,###,##0}", CDec(J001248.Text))
         End If
         J001448.Text = StrConv(J001448.Text, vbNarrow)
-        If Not IsNumeric(J001448.Text) Then
+        If Not Decimal.TryParse(J001448.Text, Nothing) Then
             J001448.Text = "0"
             If vError = False Then
                 vError = True
@@ -2257,7 +2257,7 @@ Partial Public Class J07021FZ画
             J001448.Text = String.Format("{0:###,###,###,##0}", CDec(J001448.Text))
         End If
         J001548.Text = StrConv(J001548.Text, vbNarrow)
-        If Not IsNumeric(J001548.Text) Then
+        If Not Decimal.TryParse(J001548.Text, Nothing) Then
             J001548.Text = "0"
             If vError = False Then
                 vError = True
@@ -2267,7 +2267,7 @@ Partial Public Class J07021FZ画
             J001548.Text = String.Format("{0:###,###,###,##0}", CDec(J001548.Text))
         End If
         J001149.Text = StrConv(J001149.Text, vbNarrow)
-        If Not IsNumeric(J001149.Text) Then
+        If Not Decimal.TryParse(J001149.Text, Nothing) Then
             J001149.Text = "0"
             If vError = False Then
                 vError = True
@@ -2277,7 +2277,7 @@ Partial Public Class J07021FZ画
             J001149.Text = String.Format("{0:###,###,###,##0}", CDec(J001149.Text))
         End If
         J001249.Text = StrConv(J001249.Text, vbNarrow)
-        If Not IsNumeric(J001249.Text) Then
+        If Not Decimal.TryParse(J001249.Text, Nothing) Then
             J001249.Text = "0"
             If vError = False Then
                 vError = True
@@ -2287,7 +2287,7 @@ Partial Public Class J07021FZ画
             J001249.Text = String.Format("{0:###,###,###,##0}", CDec(J001249.Text))
         End If
         J001449.Text = StrConv(J001449.Text, vbNarrow)
-        If Not IsNumeric(J001449.Text) Then
+        If Not Decimal.TryParse(J001449.Text, Nothing) Then
             J001449.Text = "0"
             If vError = False Then
                 vError = True
@@ -2297,7 +2297,7 @@ Partial Public Class J07021FZ画
             J001449.Text = String.Format("{0:###,###,###,##0}", CDec(J001449.Text))
         End If
         J001549.Text = StrConv(J001549.Text, vbNarrow)
-        If Not IsNumeric(J001549.Text) Then
+        If Not Decimal.TryParse(J001549.Text, Nothing) Then
             J001549.Text = "0"
             If vError = False Then
                 vError = True
@@ -2307,7 +2307,7 @@ Partial Public Class J07021FZ画
             J001549.Text = String.Format("{0:###,###,###,##0}", CDec(J001549.Text))
         End If
         J001150.Text = StrConv(J001150.Text, vbNarrow)
-        If Not IsNumeric(J001150.Text) Then
+        If Not Decimal.TryParse(J001150.Text, Nothing) Then
             J001150.Text = "0"
             If vError = False Then
                 vError = True
@@ -2317,7 +2317,7 @@ Partial Public Class J07021FZ画
             J001150.Text = String.Format("{0:###,###,###,##0}", CDec(J001150.Text))
         End If
         J001250.Text = StrConv(J001250.Text, vbNarrow)
-        If Not IsNumeric(J001250.Text) Then
+        If Not Decimal.TryParse(J001250.Text, Nothing) Then
             J001250.Text = "0"
             If vError = False Then
                 vError = True
@@ -2327,7 +2327,7 @@ Partial Public Class J07021FZ画
             J001250.Text = String.Format("{0:###,###,###,##0}", CDec(J001250.Text))
         End If
         J001450.Text = StrConv(J001450.Text, vbNarrow)
-        If Not IsNumeric(J001450.Text) Then
+        If Not Decimal.TryParse(J001450.Text, Nothing) Then
             J001450.Text = "0"
             If vError = False Then
                 vError = True
@@ -2337,7 +2337,7 @@ Partial Public Class J07021FZ画
             J001450.Text = String.Format("{0:###,###,###,##0}", CDec(J001450.Text))
         End If
         J001550.Text = StrConv(J001550.Text, vbNarrow)
-        If Not IsNumeric(J001550.Text) Then
+        If Not Decimal.TryParse(J001550.Text, Nothing) Then
             J001550.Text = "0"
             If vError = False Then
                 vError = True
@@ -2347,7 +2347,7 @@ Partial Public Class J07021FZ画
             J001550.Text = String.Format("{0:###,###,###,##0}", CDec(J001550.Text))
         End If
         J001151.Text = StrConv(J001151.Text, vbNarrow)
-        If Not IsNumeric(J001151.Text) Then
+        If Not Decimal.TryParse(J001151.Text, Nothing) Then
             J001151.Text = "0"
             If vError = False Then
                 vError = True
@@ -2357,7 +2357,7 @@ Partial Public Class J07021FZ画
             J001151.Text = String.Format("{0:###,###,###,##0}", CDec(J001151.Text))
         End If
         J001251.Text = StrConv(J001251.Text, vbNarrow)
-        If Not IsNumeric(J001251.Text) Then
+        If Not Decimal.TryParse(J001251.Text, Nothing) Then
             J001251.Text = "0"
             If vError = False Then
                 vError = True
@@ -2367,7 +2367,7 @@ Partial Public Class J07021FZ画
             J001251.Text = String.Format("{0:###,###,###,##0}", CDec(J001251.Text))
         End If
         J001451.Text = StrConv(J001451.Text, vbNarrow)
-        If Not IsNumeric(J001451.Text) Then
+        If Not Decimal.TryParse(J001451.Text, Nothing) Then
             J001451.Text = "0"
             If vError = False Then
                 vError = True
@@ -2377,7 +2377,7 @@ Partial Public Class J07021FZ画
             J001451.Text = String.Format("{0:###,###,###,##0}", CDec(J001451.Text))
         End If
         J001551.Text = StrConv(J001551.Text, vbNarrow)
-        If Not IsNumeric(J001551.Text) Then
+        If Not Decimal.TryParse(J001551.Text, Nothing) Then
             J001551.Text = "0"
             If vError = False Then
                 vError = True
@@ -2387,7 +2387,7 @@ Partial Public Class J07021FZ画
             J001551.Text = String.Format("{0:###,###,###,##0}", CDec(J001551.Text))
         End If
         J001152.Text = StrConv(J001152.Text, vbNarrow)
-        If Not IsNumeric(J001152.Text) Then
+        If Not Decimal.TryParse(J001152.Text, Nothing) Then
             J001152.Text = "0"
             If vError = False Then
                 vError = True
@@ -2397,7 +2397,7 @@ Partial Public Class J07021FZ画
             J001152.Text = String.Format("{0:###,###,###,##0}", CDec(J001152.Text))
         End If
         J001252.Text = StrConv(J001252.Text, vbNarrow)
-        If Not IsNumeric(J001252.Text) Then
+        If Not Decimal.TryParse(J001252.Text, Nothing) Then
             J001252.Text = "0"
             If vError = False Then
                 vError = True
@@ -2407,7 +2407,7 @@ Partial Public Class J07021FZ画
             J001252.Text = String.Format("{0:###,###,###,##0}", CDec(J001252.Text))
         End If
         J001452.Text = StrConv(J001452.Text, vbNarrow)
-        If Not IsNumeric(J001452.Text) Then
+        If Not Decimal.TryParse(J001452.Text, Nothing) Then
             J001452.Text = "0"
             If vError = False Then
                 vError = True
@@ -2417,7 +2417,7 @@ Partial Public Class J07021FZ画
             J001452.Text = String.Format("{0:###,###,###,##0}", CDec(J001452.Text))
         End If
         J001552.Text = StrConv(J001552.Text, vbNarrow)
-        If Not IsNumeric(J001552.Text) Then
+        If Not Decimal.TryParse(J001552.Text, Nothing) Then
             J001552.Text = "0"
             If vError = False Then
                 vError = True
@@ -2427,7 +2427,7 @@ Partial Public Class J07021FZ画
             J001552.Text = String.Format("{0:###,###,###,##0}", CDec(J001552.Text))
         End If
         J001153.Text = StrConv(J001153.Text, vbNarrow)
-        If Not IsNumeric(J001153.Text) Then
+        If Not Decimal.TryParse(J001153.Text, Nothing) Then
             J001153.Text = "0"
             If vError = False Then
                 vError = True
@@ -2437,7 +2437,7 @@ Partial Public Class J07021FZ画
             J001153.Text = String.Format("{0:###,###,###,##0}", CDec(J001153.Text))
         End If
         J001253.Text = StrConv(J001253.Text, vbNarrow)
-        If Not IsNumeric(J001253.Text) Then
+        If Not Decimal.TryParse(J001253.Text, Nothing) Then
             J001253.Text = "0"
             If vError = False Then
                 vError = True
@@ -2447,7 +2447,7 @@ Partial Public Class J07021FZ画
             J001253.Text = String.Format("{0:###,###,###,##0}", CDec(J001253.Text))
         End If
         J001453.Text = StrConv(J001453.Text, vbNarrow)
-        If Not IsNumeric(J001453.Text) Then
+        If Not Decimal.TryParse(J001453.Text, Nothing) Then
             J001453.Text = "0"
             If vError = False Then
                 vError = True
@@ -2457,7 +2457,7 @@ Partial Public Class J07021FZ画
             J001453.Text = String.Format("{0:###,###,###,##0}", CDec(J001453.Text))
         End If
         J001553.Text = StrConv(J001553.Text, vbNarrow)
-        If Not IsNumeric(J001553.Text) Then
+        If Not Decimal.TryParse(J001553.Text, Nothing) Then
             J001553.Text = "0"
             If vError = False Then
                 vError = True
@@ -2467,7 +2467,7 @@ Partial Public Class J07021FZ画
             J001553.Text = String.Format("{0:###,###,###,##0}", CDec(J001553.Text))
         End If
         J001154.Text = StrConv(J001154.Text, vbNarrow)
-        If Not IsNumeric(J001154.Text) Then
+        If Not Decimal.TryParse(J001154.Text, Nothing) Then
             J001154.Text = "0"
             If vError = False Then
                 vError = True
@@ -2477,7 +2477,7 @@ Partial Public Class J07021FZ画
             J001154.Text = String.Format("{0:###,###,###,##0}", CDec(J001154.Text))
         End If
         J001254.Text = StrConv(J001254.Text, vbNarrow)
-        If Not IsNumeric(J001254.Text) Then
+        If Not Decimal.TryParse(J001254.Text, Nothing) Then
             J001254.Text = "0"
             If vError = False Then
                 vError = True
@@ -2487,7 +2487,7 @@ Partial Public Class J07021FZ画
             J001254.Text = String.Format("{0:###,###,###,##0}", CDec(J001254.Text))
         End If
         J001454.Text = StrConv(J001454.Text, vbNarrow)
-        If Not IsNumeric(J001454.Text) Then
+        If Not Decimal.TryParse(J001454.Text, Nothing) Then
             J001454.Text = "0"
             If vError = False Then
                 vError = True
@@ -2497,7 +2497,7 @@ Partial Public Class J07021FZ画
             J001454.Text = String.Format("{0:###,###,###,##0}", CDec(J001454.Text))
         End If
         J001554.Text = StrConv(J001554.Text, vbNarrow)
-        If Not IsNumeric(J001554.Text) Then
+        If Not Decimal.TryParse(J001554.Text, Nothing) Then
             J001554.Text = "0"
             If vError = False Then
                 vError = True
@@ -2507,7 +2507,7 @@ Partial Public Class J07021FZ画
             J001554.Text = String.Format("{0:###,###,###,##0}", CDec(J001554.Text))
         End If
         J001155.Text = StrConv(J001155.Text, vbNarrow)
-        If Not IsNumeric(J001155.Text) Then
+        If Not Decimal.TryParse(J001155.Text, Nothing) Then
             J001155.Text = "0"
             If vError = False Then
                 vError = True
@@ -2517,7 +2517,7 @@ Partial Public Class J07021FZ画
             J001155.Text = String.Format("{0:###,###,###,##0}", CDec(J001155.Text))
         End If
         J001255.Text = StrConv(J001255.Text, vbNarrow)
-        If Not IsNumeric(J001255.Text) Then
+        If Not Decimal.TryParse(J001255.Text, Nothing) Then
             J001255.Text = "0"
             If vError = False Then
                 vError = True
@@ -2527,7 +2527,7 @@ Partial Public Class J07021FZ画
             J001255.Text = String.Format("{0:###,###,###,##0}", CDec(J001255.Text))
         End If
         J001455.Text = StrConv(J001455.Text, vbNarrow)
-        If Not IsNumeric(J001455.Text) Then
+        If Not Decimal.TryParse(J001455.Text, Nothing) Then
             J001455.Text = "0"
             If vError = False Then
                 vError = True
@@ -2537,7 +2537,7 @@ Partial Public Class J07021FZ画
             J001455.Text = String.Format("{0:###,###,###,##0}", CDec(J001455.Text))
         End If
         J001555.Text = StrConv(J001555.Text, vbNarrow)
-        If Not IsNumeric(J001555.Text) Then
+        If Not Decimal.TryParse(J001555.Text, Nothing) Then
             J001555.Text = "0"
             If vError = False Then
                 vError = True
@@ -2547,7 +2547,7 @@ Partial Public Class J07021FZ画
             J001555.Text = String.Format("{0:###,###,###,##0}", CDec(J001555.Text))
         End If
         J001156.Text = StrConv(J001156.Text, vbNarrow)
-        If Not IsNumeric(J001156.Text) Then
+        If Not Decimal.TryParse(J001156.Text, Nothing) Then
             J001156.Text = "0"
             If vError = False Then
                 vError = True
@@ -2557,7 +2557,7 @@ Partial Public Class J07021FZ画
             J001156.Text = String.Format("{0:###,###,###,##0}", CDec(J001156.Text))
         End If
         J001256.Text = StrConv(J001256.Text, vbNarrow)
-        If Not IsNumeric(J001256.Text) Then
+        If Not Decimal.TryParse(J001256.Text, Nothing) Then
             J001256.Text = "0"
             If vError = False Then
                 vError = True
@@ -2567,7 +2567,7 @@ Partial Public Class J07021FZ画
             J001256.Text = String.Format("{0:###,###,###,##0}", CDec(J001256.Text))
         End If
         J001456.Text = StrConv(J001456.Text, vbNarrow)
-        If Not IsNumeric(J001456.Text) Then
+        If Not Decimal.TryParse(J001456.Text, Nothing) Then
             J001456.Text = "0"
             If vError = False Then
                 vError = True
@@ -2577,7 +2577,7 @@ Partial Public Class J07021FZ画
             J001456.Text = String.Format("{0:###,###,###,##0}", CDec(J001456.Text))
         End If
         J001556.Text = StrConv(J001556.Text, vbNarrow)
-        If Not IsNumeric(J001556.Text) Then
+        If Not Decimal.TryParse(J001556.Text, Nothing) Then
             J001556.Text = "0"
             If vError = False Then
                 vError = True
@@ -2587,7 +2587,7 @@ Partial Public Class J07021FZ画
             J001556.Text = String.Format("{0:###,###,###,##0}", CDec(J001556.Text))
         End If
         J001157.Text = StrConv(J001157.Text, vbNarrow)
-        If Not IsNumeric(J001157.Text) Then
+        If Not Decimal.TryParse(J001157.Text, Nothing) Then
             J001157.Text = "0"
             If vError = False Then
                 vError = True
@@ -2597,7 +2597,7 @@ Partial Public Class J07021FZ画
             J001157.Text = String.Format("{0:###,###,###,##0}", CDec(J001157.Text))
         End If
         J001257.Text = StrConv(J001257.Text, vbNarrow)
-        If Not IsNumeric(J001257.Text) Then
+        If Not Decimal.TryParse(J001257.Text, Nothing) Then
             J001257.Text = "0"
             If vError = False Then
                 vError = True
@@ -2607,7 +2607,7 @@ Partial Public Class J07021FZ画
             J001257.Text = String.Format("{0:###,###,###,##0}", CDec(J001257.Text))
         End If
         J001457.Text = StrConv(J001457.Text, vbNarrow)
-        If Not IsNumeric(J001457.Text) Then
+        If Not Decimal.TryParse(J001457.Text, Nothing) Then
             J001457.Text = "0"
             If vError = False Then
                 vError = True
@@ -2617,7 +2617,7 @@ Partial Public Class J07021FZ画
             J001457.Text = String.Format("{0:###,###,###,##0}", CDec(J001457.Text))
         End If
         J001557.Text = StrConv(J001557.Text, vbNarrow)
-        If Not IsNumeric(J001557.Text) Then
+        If Not Decimal.TryParse(J001557.Text, Nothing) Then
             J001557.Text = "0"
             If vError = False Then
                 vError = True
@@ -2627,7 +2627,7 @@ Partial Public Class J07021FZ画
             J001557.Text = String.Format("{0:###,###,###,##0}", CDec(J001557.Text))
         End If
         J001158.Text = StrConv(J001158.Text, vbNarrow)
-        If Not IsNumeric(J001158.Text) Then
+        If Not Decimal.TryParse(J001158.Text, Nothing) Then
             J001158.Text = "0"
             If vError = False Then
                 vError = True
@@ -2637,7 +2637,7 @@ Partial Public Class J07021FZ画
             J001158.Text = String.Format("{0:###,###,###,##0}", CDec(J001158.Text))
         End If
         J001258.Text = StrConv(J001258.Text, vbNarrow)
-        If Not IsNumeric(J001258.Text) Then
+        If Not Decimal.TryParse(J001258.Text, Nothing) Then
             J001258.Text = "0"
             If vError = False Then
                 vError = True
@@ -2647,7 +2647,7 @@ Partial Public Class J07021FZ画
             J001258.Text = String.Format("{0:###,###,###,##0}", CDec(J001258.Text))
         End If
         J001458.Text = StrConv(J001458.Text, vbNarrow)
-        If Not IsNumeric(J001458.Text) Then
+        If Not Decimal.TryParse(J001458.Text, Nothing) Then
             J001458.Text = "0"
             If vError = False Then
                 vError = True
@@ -2657,7 +2657,7 @@ Partial Public Class J07021FZ画
             J001458.Text = String.Format("{0:###,###,###,##0}", CDec(J001458.Text))
         End If
         J001558.Text = StrConv(J001558.Text, vbNarrow)
-        If Not IsNumeric(J001558.Text) Then
+        If Not Decimal.TryParse(J001558.Text, Nothing) Then
             J001558.Text = "0"
             If vError = False Then
                 vError = True
@@ -2667,7 +2667,7 @@ Partial Public Class J07021FZ画
             J001558.Text = String.Format("{0:###,###,###,##0}", CDec(J001558.Text))
         End If
         J001159.Text = StrConv(J001159.Text, vbNarrow)
-        If Not IsNumeric(J001159.Text) Then
+        If Not Decimal.TryParse(J001159.Text, Nothing) Then
             J001159.Text = "0"
             If vError = False Then
                 vError = True
@@ -2677,7 +2677,7 @@ Partial Public Class J07021FZ画
             J001159.Text = String.Format("{0:###,###,###,##0}", CDec(J001159.Text))
         End If
         J001259.Text = StrConv(J001259.Text, vbNarrow)
-        If Not IsNumeric(J001259.Text) Then
+        If Not Decimal.TryParse(J001259.Text, Nothing) Then
             J001259.Text = "0"
             If vError = False Then
                 vError = True
@@ -2687,7 +2687,7 @@ Partial Public Class J07021FZ画
             J001259.Text = String.Format("{0:###,###,###,##0}", CDec(J001259.Text))
         End If
         J001459.Text = StrConv(J001459.Text, vbNarrow)
-        If Not IsNumeric(J001459.Text) Then
+        If Not Decimal.TryParse(J001459.Text, Nothing) Then
             J001459.Text = "0"
             If vError = False Then
                 vError = True
@@ -2697,7 +2697,7 @@ Partial Public Class J07021FZ画
             J001459.Text = String.Format("{0:###,###,###,##0}", CDec(J001459.Text))
         End If
         J001559.Text = StrConv(J001559.Text, vbNarrow)
-        If Not IsNumeric(J001559.Text) Then
+        If Not Decimal.TryParse(J001559.Text, Nothing) Then
             J001559.Text = "0"
             If vError = False Then
                 vError = True
@@ -2707,7 +2707,7 @@ Partial Public Class J07021FZ画
             J001559.Text = String.Format("{0:###,###,###,##0}", CDec(J001559.Text))
         End If
         J001160.Text = StrConv(J001160.Text, vbNarrow)
-        If Not IsNumeric(J001160.Text) Then
+        If Not Decimal.TryParse(J001160.Text, Nothing) Then
             J001160.Text = "0"
             If vError = False Then
                 vError = True
@@ -2717,7 +2717,7 @@ Partial Public Class J07021FZ画
             J001160.Text = String.Format("{0:###,###,###,##0}", CDec(J001160.Text))
         End If
         J001260.Text = StrConv(J001260.Text, vbNarrow)
-        If Not IsNumeric(J001260.Text) Then
+        If Not Decimal.TryParse(J001260.Text, Nothing) Then
             J001260.Text = "0"
             If vError = False Then
                 vError = True
@@ -2727,7 +2727,7 @@ Partial Public Class J07021FZ画
             J001260.Text = String.Format("{0:###,###,###,##0}", CDec(J001260.Text))
         End If
         J001460.Text = StrConv(J001460.Text, vbNarrow)
-        If Not IsNumeric(J001460.Text) Then
+        If Not Decimal.TryParse(J001460.Text, Nothing) Then
             J001460.Text = "0"
             If vError = False Then
                 vError = True
@@ -2739,7 +2739,7 @@ Partial Public Class J07021FZ画
         ' Last field in check order. A failure here takes the focus only if every earlier field
         ' passed.
         J001560.Text = StrConv(J001560.Text, vbNarrow)
-        If Not IsNumeric(J001560.Text) Then
+        If Not Decimal.TryParse(J001560.Text, Nothing) Then
             J001560.Text = "0"
             If vError = False Then
                 vError = True

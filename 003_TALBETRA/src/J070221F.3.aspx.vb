@@ -22,9 +22,9 @@ Partial Public Class J070221F画
         ' "１２３４" is read as "1234". The converted text is written back to the box, so the user
         ' sees the half-width form even if nothing else changes.
         J001101.Text = StrConv(J001101.Text, vbNarrow, 0)
-        ' An empty box fails IsNumeric, so it is reset to 0 and counts as an error like any other
+        ' An empty box fails Decimal.TryParse, so it is reset to 0 and counts as an error like any other
         ' bad entry. A blank box therefore triggers the message and can take focus.
-        If Not IsNumeric(J001101.Text) Then
+        If Not Decimal.TryParse(J001101.Text, Nothing) Then
             ' Assigning the Integer 0 to the Text property relies on an implicit conversion to the
             ' string "0". This compiles only while Option Strict is off. The user's invalid text
             ' is discarded here and is not shown again.
@@ -50,7 +50,7 @@ Partial Public Class J070221F画
         ' test, reset or reformat, and record the first error. A change to one block has to be
         ' made in all of them, or boxes on the same page will be normalized differently.
         J001201.Text = StrConv(J001201.Text, vbNarrow, 0)
-        If Not IsNumeric(J001201.Text) Then
+        If Not Decimal.TryParse(J001201.Text, Nothing) Then
             J001201.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -60,7 +60,7 @@ Partial Public Class J070221F画
             J001201.Text = String.Format("{0:###,###,###,##0}", CDec(J001201.Text))
         End If
         J001401.Text = StrConv(J001401.Text, vbNarrow, 0)
-        If Not IsNumeric(J001401.Text) Then
+        If Not Decimal.TryParse(J001401.Text, Nothing) Then
             J001401.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -70,7 +70,7 @@ Partial Public Class J070221F画
             J001401.Text = String.Format("{0:###,###,###,##0}", CDec(J001401.Text))
         End If
         J001501.Text = StrConv(J001501.Text, vbNarrow, 0)
-        If Not IsNumeric(J001501.Text) Then
+        If Not Decimal.TryParse(J001501.Text, Nothing) Then
             J001501.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -80,7 +80,7 @@ Partial Public Class J070221F画
             J001501.Text = String.Format("{0:###,###,###,##0}", CDec(J001501.Text))
         End If
         J001601.Text = StrConv(J001601.Text, vbNarrow, 0)
-        If Not IsNumeric(J001601.Text) Then
+        If Not Decimal.TryParse(J001601.Text, Nothing) Then
             J001601.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -90,7 +90,7 @@ Partial Public Class J070221F画
             J001601.Text = String.Format("{0:###,###,###,##0}", CDec(J001601.Text))
         End If
         J001102.Text = StrConv(J001102.Text, vbNarrow, 0)
-        If Not IsNumeric(J001102.Text) Then
+        If Not Decimal.TryParse(J001102.Text, Nothing) Then
             J001102.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -100,7 +100,7 @@ Partial Public Class J070221F画
             J001102.Text = String.Format("{0:###,###,###,##0}", CDec(J001102.Text))
         End If
         J001202.Text = StrConv(J001202.Text, vbNarrow, 0)
-        If Not IsNumeric(J001202.Text) Then
+        If Not Decimal.TryParse(J001202.Text, Nothing) Then
             J001202.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -110,7 +110,7 @@ Partial Public Class J070221F画
             J001202.Text = String.Format("{0:###,###,###,##0}", CDec(J001202.Text))
         End If
         J001402.Text = StrConv(J001402.Text, vbNarrow, 0)
-        If Not IsNumeric(J001402.Text) Then
+        If Not Decimal.TryParse(J001402.Text, Nothing) Then
             J001402.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -120,7 +120,7 @@ Partial Public Class J070221F画
             J001402.Text = String.Format("{0:###,###,###,##0}", CDec(J001402.Text))
         End If
         J001502.Text = StrConv(J001502.Text, vbNarrow, 0)
-        If Not IsNumeric(J001502.Text) Then
+        If Not Decimal.TryParse(J001502.Text, Nothing) Then
             J001502.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -130,7 +130,7 @@ Partial Public Class J070221F画
             J001502.Text = String.Format("{0:###,###,###,##0}", CDec(J001502.Text))
         End If
         J001602.Text = StrConv(J001602.Text, vbNarrow, 0)
-        If Not IsNumeric(J001602.Text) Then
+        If Not Decimal.TryParse(J001602.Text, Nothing) Then
             J001602.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -140,7 +140,7 @@ Partial Public Class J070221F画
             J001602.Text = String.Format("{0:###,###,###,##0}", CDec(J001602.Text))
         End If
         J001103.Text = StrConv(J001103.Text, vbNarrow, 0)
-        If Not IsNumeric(J001103.Text) Then
+        If Not Decimal.TryParse(J001103.Text, Nothing) Then
             J001103.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -150,7 +150,7 @@ Partial Public Class J070221F画
             J001103.Text = String.Format("{0:###,###,###,##0}", CDec(J001103.Text))
         End If
         J001203.Text = StrConv(J001203.Text, vbNarrow, 0)
-        If Not IsNumeric(J001203.Text) Then
+        If Not Decimal.TryParse(J001203.Text, Nothing) Then
             J001203.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -160,7 +160,7 @@ Partial Public Class J070221F画
             J001203.Text = String.Format("{0:###,###,###,##0}", CDec(J001203.Text))
         End If
         J001403.Text = StrConv(J001403.Text, vbNarrow, 0)
-        If Not IsNumeric(J001403.Text) Then
+        If Not Decimal.TryParse(J001403.Text, Nothing) Then
             J001403.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -170,7 +170,7 @@ Partial Public Class J070221F画
             J001403.Text = String.Format("{0:###,###,###,##0}", CDec(J001403.Text))
         End If
         J001503.Text = StrConv(J001503.Text, vbNarrow, 0)
-        If Not IsNumeric(J001503.Text) Then
+        If Not Decimal.TryParse(J001503.Text, Nothing) Then
             J001503.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -180,7 +180,7 @@ Partial Public Class J070221F画
             J001503.Text = String.Format("{0:###,###,###,##0}", CDec(J001503.Text))
         End If
         J001603.Text = StrConv(J001603.Text, vbNarrow, 0)
-        If Not IsNumeric(J001603.Text) Then
+        If Not Decimal.TryParse(J001603.Text, Nothing) Then
             J001603.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -190,7 +190,7 @@ Partial Public Class J070221F画
             J001603.Text = String.Format("{0:###,###,###,##0}", CDec(J001603.Text))
         End If
         J001104.Text = StrConv(J001104.Text, vbNarrow, 0)
-        If Not IsNumeric(J001104.Text) Then
+        If Not Decimal.TryParse(J001104.Text, Nothing) Then
             J001104.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -200,7 +200,7 @@ Partial Public Class J070221F画
             J001104.Text = String.Format("{0:###,###,###,##0}", CDec(J001104.Text))
         End If
         J001204.Text = StrConv(J001204.Text, vbNarrow, 0)
-        If Not IsNumeric(J001204.Text) Then
+        If Not Decimal.TryParse(J001204.Text, Nothing) Then
             J001204.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -210,7 +210,7 @@ Partial Public Class J070221F画
             J001204.Text = String.Format("{0:###,###,###,##0}", CDec(J001204.Text))
         End If
         J001404.Text = StrConv(J001404.Text, vbNarrow, 0)
-        If Not IsNumeric(J001404.Text) Then
+        If Not Decimal.TryParse(J001404.Text, Nothing) Then
             J001404.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -220,7 +220,7 @@ Partial Public Class J070221F画
             J001404.Text = String.Format("{0:###,###,###,##0}", CDec(J001404.Text))
         End If
         J001504.Text = StrConv(J001504.Text, vbNarrow, 0)
-        If Not IsNumeric(J001504.Text) Then
+        If Not Decimal.TryParse(J001504.Text, Nothing) Then
             J001504.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -230,7 +230,7 @@ Partial Public Class J070221F画
             J001504.Text = String.Format("{0:###,###,###,##0}", CDec(J001504.Text))
         End If
         J001604.Text = StrConv(J001604.Text, vbNarrow, 0)
-        If Not IsNumeric(J001604.Text) Then
+        If Not Decimal.TryParse(J001604.Text, Nothing) Then
             J001604.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -240,7 +240,7 @@ Partial Public Class J070221F画
             J001604.Text = String.Format("{0:###,###,###,##0}", CDec(J001604.Text))
         End If
         J001105.Text = StrConv(J001105.Text, vbNarrow, 0)
-        If Not IsNumeric(J001105.Text) Then
+        If Not Decimal.TryParse(J001105.Text, Nothing) Then
             J001105.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -250,7 +250,7 @@ Partial Public Class J070221F画
             J001105.Text = String.Format("{0:###,###,###,##0}", CDec(J001105.Text))
         End If
         J001205.Text = StrConv(J001205.Text, vbNarrow, 0)
-        If Not IsNumeric(J001205.Text) Then
+        If Not Decimal.TryParse(J001205.Text, Nothing) Then
             J001205.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -260,7 +260,7 @@ Partial Public Class J070221F画
             J001205.Text = String.Format("{0:###,###,###,##0}", CDec(J001205.Text))
         End If
         J001405.Text = StrConv(J001405.Text, vbNarrow, 0)
-        If Not IsNumeric(J001405.Text) Then
+        If Not Decimal.TryParse(J001405.Text, Nothing) Then
             J001405.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -270,7 +270,7 @@ Partial Public Class J070221F画
             J001405.Text = String.Format("{0:###,###,###,##0}", CDec(J001405.Text))
         End If
         J001505.Text = StrConv(J001505.Text, vbNarrow, 0)
-        If Not IsNumeric(J001505.Text) Then
+        If Not Decimal.TryParse(J001505.Text, Nothing) Then
             J001505.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -280,7 +280,7 @@ Partial Public Class J070221F画
             J001505.Text = String.Format("{0:###,###,###,##0}", CDec(J001505.Text))
         End If
         J001605.Text = StrConv(J001605.Text, vbNarrow, 0)
-        If Not IsNumeric(J001605.Text) Then
+        If Not Decimal.TryParse(J001605.Text, Nothing) Then
             J001605.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -290,7 +290,7 @@ Partial Public Class J070221F画
             J001605.Text = String.Format("{0:###,###,###,##0}", CDec(J001605.Text))
         End If
         J001106.Text = StrConv(J001106.Text, vbNarrow, 0)
-        If Not IsNumeric(J001106.Text) Then
+        If Not Decimal.TryParse(J001106.Text, Nothing) Then
             J001106.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -300,7 +300,7 @@ Partial Public Class J070221F画
             J001106.Text = String.Format("{0:###,###,###,##0}", CDec(J001106.Text))
         End If
         J001206.Text = StrConv(J001206.Text, vbNarrow, 0)
-        If Not IsNumeric(J001206.Text) Then
+        If Not Decimal.TryParse(J001206.Text, Nothing) Then
             J001206.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -310,7 +310,7 @@ Partial Public Class J070221F画
             J001206.Text = String.Format("{0:###,###,###,##0}", CDec(J001206.Text))
         End If
         J001406.Text = StrConv(J001406.Text, vbNarrow, 0)
-        If Not IsNumeric(J001406.Text) Then
+        If Not Decimal.TryParse(J001406.Text, Nothing) Then
             J001406.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -320,7 +320,7 @@ Partial Public Class J070221F画
             J001406.Text = String.Format("{0:###,###,###,##0}", CDec(J001406.Text))
         End If
         J001506.Text = StrConv(J001506.Text, vbNarrow, 0)
-        If Not IsNumeric(J001506.Text) Then
+        If Not Decimal.TryParse(J001506.Text, Nothing) Then
             J001506.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -330,7 +330,7 @@ Partial Public Class J070221F画
             J001506.Text = String.Format("{0:###,###,###,##0}", CDec(J001506.Text))
         End If
         J001606.Text = StrConv(J001606.Text, vbNarrow, 0)
-        If Not IsNumeric(J001606.Text) Then
+        If Not Decimal.TryParse(J001606.Text, Nothing) Then
             J001606.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -340,7 +340,7 @@ Partial Public Class J070221F画
             J001606.Text = String.Format("{0:###,###,###,##0}", CDec(J001606.Text))
         End If
         J001107.Text = StrConv(J001107.Text, vbNarrow, 0)
-        If Not IsNumeric(J001107.Text) Then
+        If Not Decimal.TryParse(J001107.Text, Nothing) Then
             J001107.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -350,7 +350,7 @@ Partial Public Class J070221F画
             J001107.Text = String.Format("{0:###,###,###,##0}", CDec(J001107.Text))
         End If
         J001207.Text = StrConv(J001207.Text, vbNarrow, 0)
-        If Not IsNumeric(J001207.Text) Then
+        If Not Decimal.TryParse(J001207.Text, Nothing) Then
             J001207.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -360,7 +360,7 @@ Partial Public Class J070221F画
             J001207.Text = String.Format("{0:###,###,###,##0}", CDec(J001207.Text))
         End If
         J001407.Text = StrConv(J001407.Text, vbNarrow, 0)
-        If Not IsNumeric(J001407.Text) Then
+        If Not Decimal.TryParse(J001407.Text, Nothing) Then
             J001407.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -370,7 +370,7 @@ Partial Public Class J070221F画
             J001407.Text = String.Format("{0:###,###,###,##0}", CDec(J001407.Text))
         End If
         J001507.Text = StrConv(J001507.Text, vbNarrow, 0)
-        If Not IsNumeric(J001507.Text) Then
+        If Not Decimal.TryParse(J001507.Text, Nothing) Then
             J001507.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -380,7 +380,7 @@ Partial Public Class J070221F画
             J001507.Text = String.Format("{0:###,###,###,##0}", CDec(J001507.Text))
         End If
         J001607.Text = StrConv(J001607.Text, vbNarrow, 0)
-        If Not IsNumeric(J001607.Text) Then
+        If Not Decimal.TryParse(J001607.Text, Nothing) Then
             J001607.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -390,7 +390,7 @@ Partial Public Class J070221F画
             J001607.Text = String.Format("{0:###,###,###,##0}", CDec(J001607.Text))
         End If
         J001108.Text = StrConv(J001108.Text, vbNarrow, 0)
-        If Not IsNumeric(J001108.Text) Then
+        If Not Decimal.TryParse(J001108.Text, Nothing) Then
             J001108.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -400,7 +400,7 @@ Partial Public Class J070221F画
             J001108.Text = String.Format("{0:###,###,###,##0}", CDec(J001108.Text))
         End If
         J001208.Text = StrConv(J001208.Text, vbNarrow, 0)
-        If Not IsNumeric(J001208.Text) Then
+        If Not Decimal.TryParse(J001208.Text, Nothing) Then
             J001208.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -410,7 +410,7 @@ Partial Public Class J070221F画
             J001208.Text = String.Format("{0:###,###,###,##0}", CDec(J001208.Text))
         End If
         J001408.Text = StrConv(J001408.Text, vbNarrow, 0)
-        If Not IsNumeric(J001408.Text) Then
+        If Not Decimal.TryParse(J001408.Text, Nothing) Then
             J001408.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -420,7 +420,7 @@ Partial Public Class J070221F画
             J001408.Text = String.Format("{0:###,###,###,##0}", CDec(J001408.Text))
         End If
         J001508.Text = StrConv(J001508.Text, vbNarrow, 0)
-        If Not IsNumeric(J001508.Text) Then
+        If Not Decimal.TryParse(J001508.Text, Nothing) Then
             J001508.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -430,7 +430,7 @@ Partial Public Class J070221F画
             J001508.Text = String.Format("{0:###,###,###,##0}", CDec(J001508.Text))
         End If
         J001608.Text = StrConv(J001608.Text, vbNarrow, 0)
-        If Not IsNumeric(J001608.Text) Then
+        If Not Decimal.TryParse(J001608.Text, Nothing) Then
             J001608.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -440,7 +440,7 @@ Partial Public Class J070221F画
             J001608.Text = String.Format("{0:###,###,###,##0}", CDec(J001608.Text))
         End If
         J001109.Text = StrConv(J001109.Text, vbNarrow, 0)
-        If Not IsNumeric(J001109.Text) Then
+        If Not Decimal.TryParse(J001109.Text, Nothing) Then
             J001109.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -450,7 +450,7 @@ Partial Public Class J070221F画
             J001109.Text = String.Format("{0:###,###,###,##0}", CDec(J001109.Text))
         End If
         J001209.Text = StrConv(J001209.Text, vbNarrow, 0)
-        If Not IsNumeric(J001209.Text) Then
+        If Not Decimal.TryParse(J001209.Text, Nothing) Then
             J001209.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -460,7 +460,7 @@ Partial Public Class J070221F画
             J001209.Text = String.Format("{0:###,###,###,##0}", CDec(J001209.Text))
         End If
         J001409.Text = StrConv(J001409.Text, vbNarrow, 0)
-        If Not IsNumeric(J001409.Text) Then
+        If Not Decimal.TryParse(J001409.Text, Nothing) Then
             J001409.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -470,7 +470,7 @@ Partial Public Class J070221F画
             J001409.Text = String.Format("{0:###,###,###,##0}", CDec(J001409.Text))
         End If
         J001509.Text = StrConv(J001509.Text, vbNarrow, 0)
-        If Not IsNumeric(J001509.Text) Then
+        If Not Decimal.TryParse(J001509.Text, Nothing) Then
             J001509.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -480,7 +480,7 @@ Partial Public Class J070221F画
             J001509.Text = String.Format("{0:###,###,###,##0}", CDec(J001509.Text))
         End If
         J001609.Text = StrConv(J001609.Text, vbNarrow, 0)
-        If Not IsNumeric(J001609.Text) Then
+        If Not Decimal.TryParse(J001609.Text, Nothing) Then
             J001609.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -490,7 +490,7 @@ Partial Public Class J070221F画
             J001609.Text = String.Format("{0:###,###,###,##0}", CDec(J001609.Text))
         End If
         J001110.Text = StrConv(J001110.Text, vbNarrow, 0)
-        If Not IsNumeric(J001110.Text) Then
+        If Not Decimal.TryParse(J001110.Text, Nothing) Then
             J001110.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -500,7 +500,7 @@ Partial Public Class J070221F画
             J001110.Text = String.Format("{0:###,###,###,##0}", CDec(J001110.Text))
         End If
         J001210.Text = StrConv(J001210.Text, vbNarrow, 0)
-        If Not IsNumeric(J001210.Text) Then
+        If Not Decimal.TryParse(J001210.Text, Nothing) Then
             J001210.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -510,7 +510,7 @@ Partial Public Class J070221F画
             J001210.Text = String.Format("{0:###,###,###,##0}", CDec(J001210.Text))
         End If
         J001410.Text = StrConv(J001410.Text, vbNarrow, 0)
-        If Not IsNumeric(J001410.Text) Then
+        If Not Decimal.TryParse(J001410.Text, Nothing) Then
             J001410.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -520,7 +520,7 @@ Partial Public Class J070221F画
             J001410.Text = String.Format("{0:###,###,###,##0}", CDec(J001410.Text))
         End If
         J001510.Text = StrConv(J001510.Text, vbNarrow, 0)
-        If Not IsNumeric(J001510.Text) Then
+        If Not Decimal.TryParse(J001510.Text, Nothing) Then
             J001510.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -530,7 +530,7 @@ Partial Public Class J070221F画
             J001510.Text = String.Format("{0:###,###,###,##0}", CDec(J001510.Text))
         End If
         J001610.Text = StrConv(J001610.Text, vbNarrow, 0)
-        If Not IsNumeric(J001610.Text) Then
+        If Not Decimal.TryParse(J001610.Text, Nothing) Then
             J001610.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -540,7 +540,7 @@ Partial Public Class J070221F画
             J001610.Text = String.Format("{0:###,###,###,##0}", CDec(J001610.Text))
         End If
         J001111.Text = StrConv(J001111.Text, vbNarrow, 0)
-        If Not IsNumeric(J001111.Text) Then
+        If Not Decimal.TryParse(J001111.Text, Nothing) Then
             J001111.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -550,7 +550,7 @@ Partial Public Class J070221F画
             J001111.Text = String.Format("{0:###,###,###,##0}", CDec(J001111.Text))
         End If
         J001211.Text = StrConv(J001211.Text, vbNarrow, 0)
-        If Not IsNumeric(J001211.Text) Then
+        If Not Decimal.TryParse(J001211.Text, Nothing) Then
             J001211.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -560,7 +560,7 @@ Partial Public Class J070221F画
             J001211.Text = String.Format("{0:###,###,###,##0}", CDec(J001211.Text))
         End If
         J001411.Text = StrConv(J001411.Text, vbNarrow, 0)
-        If Not IsNumeric(J001411.Text) Then
+        If Not Decimal.TryParse(J001411.Text, Nothing) Then
             J001411.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -570,7 +570,7 @@ Partial Public Class J070221F画
             J001411.Text = String.Format("{0:###,###,###,##0}", CDec(J001411.Text))
         End If
         J001511.Text = StrConv(J001511.Text, vbNarrow, 0)
-        If Not IsNumeric(J001511.Text) Then
+        If Not Decimal.TryParse(J001511.Text, Nothing) Then
             J001511.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -580,7 +580,7 @@ Partial Public Class J070221F画
             J001511.Text = String.Format("{0:###,###,###,##0}", CDec(J001511.Text))
         End If
         J001611.Text = StrConv(J001611.Text, vbNarrow, 0)
-        If Not IsNumeric(J001611.Text) Then
+        If Not Decimal.TryParse(J001611.Text, Nothing) Then
             J001611.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -590,7 +590,7 @@ Partial Public Class J070221F画
             J001611.Text = String.Format("{0:###,###,###,##0}", CDec(J001611.Text))
         End If
         J001112.Text = StrConv(J001112.Text, vbNarrow, 0)
-        If Not IsNumeric(J001112.Text) Then
+        If Not Decimal.TryParse(J001112.Text, Nothing) Then
             J001112.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -600,7 +600,7 @@ Partial Public Class J070221F画
             J001112.Text = String.Format("{0:###,###,###,##0}", CDec(J001112.Text))
         End If
         J001212.Text = StrConv(J001212.Text, vbNarrow, 0)
-        If Not IsNumeric(J001212.Text) Then
+        If Not Decimal.TryParse(J001212.Text, Nothing) Then
             J001212.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -610,7 +610,7 @@ Partial Public Class J070221F画
             J001212.Text = String.Format("{0:###,###,###,##0}", CDec(J001212.Text))
         End If
         J001412.Text = StrConv(J001412.Text, vbNarrow, 0)
-        If Not IsNumeric(J001412.Text) Then
+        If Not Decimal.TryParse(J001412.Text, Nothing) Then
             J001412.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -620,7 +620,7 @@ Partial Public Class J070221F画
             J001412.Text = String.Format("{0:###,###,###,##0}", CDec(J001412.Text))
         End If
         J001512.Text = StrConv(J001512.Text, vbNarrow, 0)
-        If Not IsNumeric(J001512.Text) Then
+        If Not Decimal.TryParse(J001512.Text, Nothing) Then
             J001512.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -630,7 +630,7 @@ Partial Public Class J070221F画
             J001512.Text = String.Format("{0:###,###,###,##0}", CDec(J001512.Text))
         End If
         J001612.Text = StrConv(J001612.Text, vbNarrow, 0)
-        If Not IsNumeric(J001612.Text) Then
+        If Not Decimal.TryParse(J001612.Text, Nothing) Then
             J001612.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -640,7 +640,7 @@ Partial Public Class J070221F画
             J001612.Text = String.Format("{0:###,###,###,##0}", CDec(J001612.Text))
         End If
         J001113.Text = StrConv(J001113.Text, vbNarrow, 0)
-        If Not IsNumeric(J001113.Text) Then
+        If Not Decimal.TryParse(J001113.Text, Nothing) Then
             J001113.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -650,7 +650,7 @@ Partial Public Class J070221F画
             J001113.Text = String.Format("{0:###,###,###,##0}", CDec(J001113.Text))
         End If
         J001213.Text = StrConv(J001213.Text, vbNarrow, 0)
-        If Not IsNumeric(J001213.Text) Then
+        If Not Decimal.TryParse(J001213.Text, Nothing) Then
             J001213.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -660,7 +660,7 @@ Partial Public Class J070221F画
             J001213.Text = String.Format("{0:###,###,###,##0}", CDec(J001213.Text))
         End If
         J001413.Text = StrConv(J001413.Text, vbNarrow, 0)
-        If Not IsNumeric(J001413.Text) Then
+        If Not Decimal.TryParse(J001413.Text, Nothing) Then
             J001413.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -670,7 +670,7 @@ Partial Public Class J070221F画
             J001413.Text = String.Format("{0:###,###,###,##0}", CDec(J001413.Text))
         End If
         J001513.Text = StrConv(J001513.Text, vbNarrow, 0)
-        If Not IsNumeric(J001513.Text) Then
+        If Not Decimal.TryParse(J001513.Text, Nothing) Then
             J001513.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -680,7 +680,7 @@ Partial Public Class J070221F画
             J001513.Text = String.Format("{0:###,###,###,##0}", CDec(J001513.Text))
         End If
         J001613.Text = StrConv(J001613.Text, vbNarrow, 0)
-        If Not IsNumeric(J001613.Text) Then
+        If Not Decimal.TryParse(J001613.Text, Nothing) Then
             J001613.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -690,7 +690,7 @@ Partial Public Class J070221F画
             J001613.Text = String.Format("{0:###,###,###,##0}", CDec(J001613.Text))
         End If
         J001114.Text = StrConv(J001114.Text, vbNarrow, 0)
-        If Not IsNumeric(J001114.Text) Then
+        If Not Decimal.TryParse(J001114.Text, Nothing) Then
             J001114.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -700,7 +700,7 @@ Partial Public Class J070221F画
             J001114.Text = String.Format("{0:###,###,###,##0}", CDec(J001114.Text))
         End If
         J001214.Text = StrConv(J001214.Text, vbNarrow, 0)
-        If Not IsNumeric(J001214.Text) Then
+        If Not Decimal.TryParse(J001214.Text, Nothing) Then
             J001214.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -710,7 +710,7 @@ Partial Public Class J070221F画
             J001214.Text = String.Format("{0:###,###,###,##0}", CDec(J001214.Text))
         End If
         J001414.Text = StrConv(J001414.Text, vbNarrow, 0)
-        If Not IsNumeric(J001414.Text) Then
+        If Not Decimal.TryParse(J001414.Text, Nothing) Then
             J001414.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -720,7 +720,7 @@ Partial Public Class J070221F画
             J001414.Text = String.Format("{0:###,###,###,##0}", CDec(J001414.Text))
         End If
         J001514.Text = StrConv(J001514.Text, vbNarrow, 0)
-        If Not IsNumeric(J001514.Text) Then
+        If Not Decimal.TryParse(J001514.Text, Nothing) Then
             J001514.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -730,7 +730,7 @@ Partial Public Class J070221F画
             J001514.Text = String.Format("{0:###,###,###,##0}", CDec(J001514.Text))
         End If
         J001614.Text = StrConv(J001614.Text, vbNarrow, 0)
-        If Not IsNumeric(J001614.Text) Then
+        If Not Decimal.TryParse(J001614.Text, Nothing) Then
             J001614.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -740,7 +740,7 @@ Partial Public Class J070221F画
             J001614.Text = String.Format("{0:###,###,###,##0}", CDec(J001614.Text))
         End If
         J001115.Text = StrConv(J001115.Text, vbNarrow, 0)
-        If Not IsNumeric(J001115.Text) Then
+        If Not Decimal.TryParse(J001115.Text, Nothing) Then
             J001115.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -750,7 +750,7 @@ Partial Public Class J070221F画
             J001115.Text = String.Format("{0:###,###,###,##0}", CDec(J001115.Text))
         End If
         J001215.Text = StrConv(J001215.Text, vbNarrow, 0)
-        If Not IsNumeric(J001215.Text) Then
+        If Not Decimal.TryParse(J001215.Text, Nothing) Then
             J001215.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -760,7 +760,7 @@ Partial Public Class J070221F画
             J001215.Text = String.Format("{0:###,###,###,##0}", CDec(J001215.Text))
         End If
         J001415.Text = StrConv(J001415.Text, vbNarrow, 0)
-        If Not IsNumeric(J001415.Text) Then
+        If Not Decimal.TryParse(J001415.Text, Nothing) Then
             J001415.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -770,7 +770,7 @@ Partial Public Class J070221F画
             J001415.Text = String.Format("{0:###,###,###,##0}", CDec(J001415.Text))
         End If
         J001515.Text = StrConv(J001515.Text, vbNarrow, 0)
-        If Not IsNumeric(J001515.Text) Then
+        If Not Decimal.TryParse(J001515.Text, Nothing) Then
             J001515.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -780,7 +780,7 @@ Partial Public Class J070221F画
             J001515.Text = String.Format("{0:###,###,###,##0}", CDec(J001515.Text))
         End If
         J001615.Text = StrConv(J001615.Text, vbNarrow, 0)
-        If Not IsNumeric(J001615.Text) Then
+        If Not Decimal.TryParse(J001615.Text, Nothing) Then
             J001615.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -790,7 +790,7 @@ Partial Public Class J070221F画
             J001615.Text = String.Format("{0:###,###,###,##0}", CDec(J001615.Text))
         End If
         J001116.Text = StrConv(J001116.Text, vbNarrow, 0)
-        If Not IsNumeric(J001116.Text) Then
+        If Not Decimal.TryParse(J001116.Text, Nothing) Then
             J001116.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -800,7 +800,7 @@ Partial Public Class J070221F画
             J001116.Text = String.Format("{0:###,###,###,##0}", CDec(J001116.Text))
         End If
         J001216.Text = StrConv(J001216.Text, vbNarrow, 0)
-        If Not IsNumeric(J001216.Text) Then
+        If Not Decimal.TryParse(J001216.Text, Nothing) Then
             J001216.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -810,7 +810,7 @@ Partial Public Class J070221F画
             J001216.Text = String.Format("{0:###,###,###,##0}", CDec(J001216.Text))
         End If
         J001416.Text = StrConv(J001416.Text, vbNarrow, 0)
-        If Not IsNumeric(J001416.Text) Then
+        If Not Decimal.TryParse(J001416.Text, Nothing) Then
             J001416.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -820,7 +820,7 @@ Partial Public Class J070221F画
             J001416.Text = String.Format("{0:###,###,###,##0}", CDec(J001416.Text))
         End If
         J001516.Text = StrConv(J001516.Text, vbNarrow, 0)
-        If Not IsNumeric(J001516.Text) Then
+        If Not Decimal.TryParse(J001516.Text, Nothing) Then
             J001516.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -830,7 +830,7 @@ Partial Public Class J070221F画
             J001516.Text = String.Format("{0:###,###,###,##0}", CDec(J001516.Text))
         End If
         J001616.Text = StrConv(J001616.Text, vbNarrow, 0)
-        If Not IsNumeric(J001616.Text) Then
+        If Not Decimal.TryParse(J001616.Text, Nothing) Then
             J001616.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -840,7 +840,7 @@ Partial Public Class J070221F画
             J001616.Text = String.Format("{0:###,###,###,##0}", CDec(J001616.Text))
         End If
         J001117.Text = StrConv(J001117.Text, vbNarrow, 0)
-        If Not IsNumeric(J001117.Text) Then
+        If Not Decimal.TryParse(J001117.Text, Nothing) Then
             J001117.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -850,7 +850,7 @@ Partial Public Class J070221F画
             J001117.Text = String.Format("{0:###,###,###,##0}", CDec(J001117.Text))
         End If
         J001217.Text = StrConv(J001217.Text, vbNarrow, 0)
-        If Not IsNumeric(J001217.Text) Then
+        If Not Decimal.TryParse(J001217.Text, Nothing) Then
             J001217.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -860,7 +860,7 @@ Partial Public Class J070221F画
             J001217.Text = String.Format("{0:###,###,###,##0}", CDec(J001217.Text))
         End If
         J001417.Text = StrConv(J001417.Text, vbNarrow, 0)
-        If Not IsNumeric(J001417.Text) Then
+        If Not Decimal.TryParse(J001417.Text, Nothing) Then
             J001417.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -870,7 +870,7 @@ Partial Public Class J070221F画
             J001417.Text = String.Format("{0:###,###,###,##0}", CDec(J001417.Text))
         End If
         J001517.Text = StrConv(J001517.Text, vbNarrow, 0)
-        If Not IsNumeric(J001517.Text) Then
+        If Not Decimal.TryParse(J001517.Text, Nothing) Then
             J001517.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -880,7 +880,7 @@ Partial Public Class J070221F画
             J001517.Text = String.Format("{0:###,###,###,##0}", CDec(J001517.Text))
         End If
         J001617.Text = StrConv(J001617.Text, vbNarrow, 0)
-        If Not IsNumeric(J001617.Text) Then
+        If Not Decimal.TryParse(J001617.Text, Nothing) Then
             J001617.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -890,7 +890,7 @@ Partial Public Class J070221F画
             J001617.Text = String.Format("{0:###,###,###,##0}", CDec(J001617.Text))
         End If
         J001118.Text = StrConv(J001118.Text, vbNarrow, 0)
-        If Not IsNumeric(J001118.Text) Then
+        If Not Decimal.TryParse(J001118.Text, Nothing) Then
             J001118.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -900,7 +900,7 @@ Partial Public Class J070221F画
             J001118.Text = String.Format("{0:###,###,###,##0}", CDec(J001118.Text))
         End If
         J001218.Text = StrConv(J001218.Text, vbNarrow, 0)
-        If Not IsNumeric(J001218.Text) Then
+        If Not Decimal.TryParse(J001218.Text, Nothing) Then
             J001218.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -910,7 +910,7 @@ Partial Public Class J070221F画
             J001218.Text = String.Format("{0:###,###,###,##0}", CDec(J001218.Text))
         End If
         J001418.Text = StrConv(J001418.Text, vbNarrow, 0)
-        If Not IsNumeric(J001418.Text) Then
+        If Not Decimal.TryParse(J001418.Text, Nothing) Then
             J001418.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -920,7 +920,7 @@ Partial Public Class J070221F画
             J001418.Text = String.Format("{0:###,###,###,##0}", CDec(J001418.Text))
         End If
         J001518.Text = StrConv(J001518.Text, vbNarrow, 0)
-        If Not IsNumeric(J001518.Text) Then
+        If Not Decimal.TryParse(J001518.Text, Nothing) Then
             J001518.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -930,7 +930,7 @@ Partial Public Class J070221F画
             J001518.Text = String.Format("{0:###,###,###,##0}", CDec(J001518.Text))
         End If
         J001618.Text = StrConv(J001618.Text, vbNarrow, 0)
-        If Not IsNumeric(J001618.Text) Then
+        If Not Decimal.TryParse(J001618.Text, Nothing) Then
             J001618.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -940,7 +940,7 @@ Partial Public Class J070221F画
             J001618.Text = String.Format("{0:###,###,###,##0}", CDec(J001618.Text))
         End If
         J001119.Text = StrConv(J001119.Text, vbNarrow, 0)
-        If Not IsNumeric(J001119.Text) Then
+        If Not Decimal.TryParse(J001119.Text, Nothing) Then
             J001119.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -950,7 +950,7 @@ Partial Public Class J070221F画
             J001119.Text = String.Format("{0:###,###,###,##0}", CDec(J001119.Text))
         End If
         J001219.Text = StrConv(J001219.Text, vbNarrow, 0)
-        If Not IsNumeric(J001219.Text) Then
+        If Not Decimal.TryParse(J001219.Text, Nothing) Then
             J001219.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -960,7 +960,7 @@ Partial Public Class J070221F画
             J001219.Text = String.Format("{0:###,###,###,##0}", CDec(J001219.Text))
         End If
         J001419.Text = StrConv(J001419.Text, vbNarrow, 0)
-        If Not IsNumeric(J001419.Text) Then
+        If Not Decimal.TryParse(J001419.Text, Nothing) Then
             J001419.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -970,7 +970,7 @@ Partial Public Class J070221F画
             J001419.Text = String.Format("{0:###,###,###,##0}", CDec(J001419.Text))
         End If
         J001519.Text = StrConv(J001519.Text, vbNarrow, 0)
-        If Not IsNumeric(J001519.Text) Then
+        If Not Decimal.TryParse(J001519.Text, Nothing) Then
             J001519.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -980,7 +980,7 @@ Partial Public Class J070221F画
             J001519.Text = String.Format("{0:###,###,###,##0}", CDec(J001519.Text))
         End If
         J001120.Text = StrConv(J001120.Text, vbNarrow, 0)
-        If Not IsNumeric(J001120.Text) Then
+        If Not Decimal.TryParse(J001120.Text, Nothing) Then
             J001120.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -990,7 +990,7 @@ Partial Public Class J070221F画
             J001120.Text = String.Format("{0:###,###,###,##0}", CDec(J001120.Text))
         End If
         J001220.Text = StrConv(J001220.Text, vbNarrow, 0)
-        If Not IsNumeric(J001220.Text) Then
+        If Not Decimal.TryParse(J001220.Text, Nothing) Then
             J001220.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1000,7 +1000,7 @@ Partial Public Class J070221F画
             J001220.Text = String.Format("{0:###,###,###,##0}", CDec(J001220.Text))
         End If
         J001420.Text = StrConv(J001420.Text, vbNarrow, 0)
-        If Not IsNumeric(J001420.Text) Then
+        If Not Decimal.TryParse(J001420.Text, Nothing) Then
             J001420.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1010,7 +1010,7 @@ Partial Public Class J070221F画
             J001420.Text = String.Format("{0:###,###,###,##0}", CDec(J001420.Text))
         End If
         J001520.Text = StrConv(J001520.Text, vbNarrow, 0)
-        If Not IsNumeric(J001520.Text) Then
+        If Not Decimal.TryParse(J001520.Text, Nothing) Then
             J001520.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1020,7 +1020,7 @@ Partial Public Class J070221F画
             J001520.Text = String.Format("{0:###,###,###,##0}", CDec(J001520.Text))
         End If
         J001121.Text = StrConv(J001121.Text, vbNarrow, 0)
-        If Not IsNumeric(J001121.Text) Then
+        If Not Decimal.TryParse(J001121.Text, Nothing) Then
             J001121.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1030,7 +1030,7 @@ Partial Public Class J070221F画
             J001121.Text = String.Format("{0:###,###,###,##0}", CDec(J001121.Text))
         End If
         J001221.Text = StrConv(J001221.Text, vbNarrow, 0)
-        If Not IsNumeric(J001221.Text) Then
+        If Not Decimal.TryParse(J001221.Text, Nothing) Then
             J001221.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1040,7 +1040,7 @@ Partial Public Class J070221F画
             J001221.Text = String.Format("{0:###,###,###,##0}", CDec(J001221.Text))
         End If
         J001421.Text = StrConv(J001421.Text, vbNarrow, 0)
-        If Not IsNumeric(J001421.Text) Then
+        If Not Decimal.TryParse(J001421.Text, Nothing) Then
             J001421.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1050,7 +1050,7 @@ Partial Public Class J070221F画
             J001421.Text = String.Format("{0:###,###,###,##0}", CDec(J001421.Text))
         End If
         J001521.Text = StrConv(J001521.Text, vbNarrow, 0)
-        If Not IsNumeric(J001521.Text) Then
+        If Not Decimal.TryParse(J001521.Text, Nothing) Then
             J001521.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1060,7 +1060,7 @@ Partial Public Class J070221F画
             J001521.Text = String.Format("{0:###,###,###,##0}", CDec(J001521.Text))
         End If
         J001122.Text = StrConv(J001122.Text, vbNarrow, 0)
-        If Not IsNumeric(J001122.Text) Then
+        If Not Decimal.TryParse(J001122.Text, Nothing) Then
             J001122.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1070,7 +1070,7 @@ Partial Public Class J070221F画
             J001122.Text = String.Format("{0:###,###,###,##0}", CDec(J001122.Text))
         End If
         J001222.Text = StrConv(J001222.Text, vbNarrow, 0)
-        If Not IsNumeric(J001222.Text) Then
+        If Not Decimal.TryParse(J001222.Text, Nothing) Then
             J001222.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1080,7 +1080,7 @@ Partial Public Class J070221F画
             J001222.Text = String.Format("{0:###,###,###,##0}", CDec(J001222.Text))
         End If
         J001422.Text = StrConv(J001422.Text, vbNarrow, 0)
-        If Not IsNumeric(J001422.Text) Then
+        If Not Decimal.TryParse(J001422.Text, Nothing) Then
             J001422.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1090,7 +1090,7 @@ Partial Public Class J070221F画
             J001422.Text = String.Format("{0:###,###,###,##0}", CDec(J001422.Text))
         End If
         J001522.Text = StrConv(J001522.Text, vbNarrow, 0)
-        If Not IsNumeric(J001522.Text) Then
+        If Not Decimal.TryParse(J001522.Text, Nothing) Then
             J001522.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1100,7 +1100,7 @@ Partial Public Class J070221F画
             J001522.Text = String.Format("{0:###,###,###,##0}", CDec(J001522.Text))
         End If
         J001123.Text = StrConv(J001123.Text, vbNarrow, 0)
-        If Not IsNumeric(J001123.Text) Then
+        If Not Decimal.TryParse(J001123.Text, Nothing) Then
             J001123.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1110,7 +1110,7 @@ Partial Public Class J070221F画
             J001123.Text = String.Format("{0:###,###,###,##0}", CDec(J001123.Text))
         End If
         J001223.Text = StrConv(J001223.Text, vbNarrow, 0)
-        If Not IsNumeric(J001223.Text) Then
+        If Not Decimal.TryParse(J001223.Text, Nothing) Then
             J001223.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1120,7 +1120,7 @@ Partial Public Class J070221F画
             J001223.Text = String.Format("{0:###,###,###,##0}", CDec(J001223.Text))
         End If
         J001423.Text = StrConv(J001423.Text, vbNarrow, 0)
-        If Not IsNumeric(J001423.Text) Then
+        If Not Decimal.TryParse(J001423.Text, Nothing) Then
             J001423.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1130,7 +1130,7 @@ Partial Public Class J070221F画
             J001423.Text = String.Format("{0:###,###,###,##0}", CDec(J001423.Text))
         End If
         J001523.Text = StrConv(J001523.Text, vbNarrow, 0)
-        If Not IsNumeric(J001523.Text) Then
+        If Not Decimal.TryParse(J001523.Text, Nothing) Then
             J001523.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1140,7 +1140,7 @@ Partial Public Class J070221F画
             J001523.Text = String.Format("{0:###,###,###,##0}", CDec(J001523.Text))
         End If
         J001124.Text = StrConv(J001124.Text, vbNarrow, 0)
-        If Not IsNumeric(J001124.Text) Then
+        If Not Decimal.TryParse(J001124.Text, Nothing) Then
             J001124.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1150,7 +1150,7 @@ Partial Public Class J070221F画
             J001124.Text = String.Format("{0:###,###,###,##0}", CDec(J001124.Text))
         End If
         J001224.Text = StrConv(J001224.Text, vbNarrow, 0)
-        If Not IsNumeric(J001224.Text) Then
+        If Not Decimal.TryParse(J001224.Text, Nothing) Then
             J001224.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1160,7 +1160,7 @@ Partial Public Class J070221F画
             J001224.Text = String.Format("{0:###,###,###,##0}", CDec(J001224.Text))
         End If
         J001424.Text = StrConv(J001424.Text, vbNarrow, 0)
-        If Not IsNumeric(J001424.Text) Then
+        If Not Decimal.TryParse(J001424.Text, Nothing) Then
             J001424.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1170,7 +1170,7 @@ Partial Public Class J070221F画
             J001424.Text = String.Format("{0:###,###,###,##0}", CDec(J001424.Text))
         End If
         J001524.Text = StrConv(J001524.Text, vbNarrow, 0)
-        If Not IsNumeric(J001524.Text) Then
+        If Not Decimal.TryParse(J001524.Text, Nothing) Then
             J001524.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1180,7 +1180,7 @@ Partial Public Class J070221F画
             J001524.Text = String.Format("{0:###,###,###,##0}", CDec(J001524.Text))
         End If
         J001125.Text = StrConv(J001125.Text, vbNarrow, 0)
-        If Not IsNumeric(J001125.Text) Then
+        If Not Decimal.TryParse(J001125.Text, Nothing) Then
             J001125.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1190,7 +1190,7 @@ Partial Public Class J070221F画
             J001125.Text = String.Format("{0:###,###,###,##0}", CDec(J001125.Text))
         End If
         J001225.Text = StrConv(J001225.Text, vbNarrow, 0)
-        If Not IsNumeric(J001225.Text) Then
+        If Not Decimal.TryParse(J001225.Text, Nothing) Then
             J001225.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1200,7 +1200,7 @@ Partial Public Class J070221F画
             J001225.Text = String.Format("{0:###,###,###,##0}", CDec(J001225.Text))
         End If
         J001425.Text = StrConv(J001425.Text, vbNarrow, 0)
-        If Not IsNumeric(J001425.Text) Then
+        If Not Decimal.TryParse(J001425.Text, Nothing) Then
             J001425.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1210,7 +1210,7 @@ Partial Public Class J070221F画
             J001425.Text = String.Format("{0:###,###,###,##0}", CDec(J001425.Text))
         End If
         J001525.Text = StrConv(J001525.Text, vbNarrow, 0)
-        If Not IsNumeric(J001525.Text) Then
+        If Not Decimal.TryParse(J001525.Text, Nothing) Then
             J001525.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1220,7 +1220,7 @@ Partial Public Class J070221F画
             J001525.Text = String.Format("{0:###,###,###,##0}", CDec(J001525.Text))
         End If
         J001126.Text = StrConv(J001126.Text, vbNarrow, 0)
-        If Not IsNumeric(J001126.Text) Then
+        If Not Decimal.TryParse(J001126.Text, Nothing) Then
             J001126.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1230,7 +1230,7 @@ Partial Public Class J070221F画
             J001126.Text = String.Format("{0:###,###,###,##0}", CDec(J001126.Text))
         End If
         J001226.Text = StrConv(J001226.Text, vbNarrow, 0)
-        If Not IsNumeric(J001226.Text) Then
+        If Not Decimal.TryParse(J001226.Text, Nothing) Then
             J001226.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1240,7 +1240,7 @@ Partial Public Class J070221F画
             J001226.Text = String.Format("{0:###,###,###,##0}", CDec(J001226.Text))
         End If
         J001426.Text = StrConv(J001426.Text, vbNarrow, 0)
-        If Not IsNumeric(J001426.Text) Then
+        If Not Decimal.TryParse(J001426.Text, Nothing) Then
             J001426.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1250,7 +1250,7 @@ Partial Public Class J070221F画
             J001426.Text = String.Format("{0:###,###,###,##0}", CDec(J001426.Text))
         End If
         J001526.Text = StrConv(J001526.Text, vbNarrow, 0)
-        If Not IsNumeric(J001526.Text) Then
+        If Not Decimal.TryParse(J001526.Text, Nothing) Then
             J001526.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1260,7 +1260,7 @@ Partial Public Class J070221F画
             J001526.Text = String.Format("{0:###,###,###,##0}", CDec(J001526.Text))
         End If
         J001127.Text = StrConv(J001127.Text, vbNarrow, 0)
-        If Not IsNumeric(J001127.Text) Then
+        If Not Decimal.TryParse(J001127.Text, Nothing) Then
             J001127.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1270,7 +1270,7 @@ Partial Public Class J070221F画
             J001127.Text = String.Format("{0:###,###,###,##0}", CDec(J001127.Text))
         End If
         J001227.Text = StrConv(J001227.Text, vbNarrow, 0)
-        If Not IsNumeric(J001227.Text) Then
+        If Not Decimal.TryParse(J001227.Text, Nothing) Then
             J001227.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1280,7 +1280,7 @@ Partial Public Class J070221F画
             J001227.Text = String.Format("{0:###,###,###,##0}", CDec(J001227.Text))
         End If
         J001427.Text = StrConv(J001427.Text, vbNarrow, 0)
-        If Not IsNumeric(J001427.Text) Then
+        If Not Decimal.TryParse(J001427.Text, Nothing) Then
             J001427.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1290,7 +1290,7 @@ Partial Public Class J070221F画
             J001427.Text = String.Format("{0:###,###,###,##0}", CDec(J001427.Text))
         End If
         J001527.Text = StrConv(J001527.Text, vbNarrow, 0)
-        If Not IsNumeric(J001527.Text) Then
+        If Not Decimal.TryParse(J001527.Text, Nothing) Then
             J001527.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1300,7 +1300,7 @@ Partial Public Class J070221F画
             J001527.Text = String.Format("{0:###,###,###,##0}", CDec(J001527.Text))
         End If
         J001128.Text = StrConv(J001128.Text, vbNarrow, 0)
-        If Not IsNumeric(J001128.Text) Then
+        If Not Decimal.TryParse(J001128.Text, Nothing) Then
             J001128.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1310,7 +1310,7 @@ Partial Public Class J070221F画
             J001128.Text = String.Format("{0:###,###,###,##0}", CDec(J001128.Text))
         End If
         J001228.Text = StrConv(J001228.Text, vbNarrow, 0)
-        If Not IsNumeric(J001228.Text) Then
+        If Not Decimal.TryParse(J001228.Text, Nothing) Then
             J001228.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1320,7 +1320,7 @@ Partial Public Class J070221F画
             J001228.Text = String.Format("{0:###,###,###,##0}", CDec(J001228.Text))
         End If
         J001428.Text = StrConv(J001428.Text, vbNarrow, 0)
-        If Not IsNumeric(J001428.Text) Then
+        If Not Decimal.TryParse(J001428.Text, Nothing) Then
             J001428.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1330,7 +1330,7 @@ Partial Public Class J070221F画
             J001428.Text = String.Format("{0:###,###,###,##0}", CDec(J001428.Text))
         End If
         J001528.Text = StrConv(J001528.Text, vbNarrow, 0)
-        If Not IsNumeric(J001528.Text) Then
+        If Not Decimal.TryParse(J001528.Text, Nothing) Then
             J001528.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1340,7 +1340,7 @@ Partial Public Class J070221F画
             J001528.Text = String.Format("{0:###,###,###,##0}", CDec(J001528.Text))
         End If
         J001129.Text = StrConv(J001129.Text, vbNarrow, 0)
-        If Not IsNumeric(J001129.Text) Then
+        If Not Decimal.TryParse(J001129.Text, Nothing) Then
             J001129.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1350,7 +1350,7 @@ Partial Public Class J070221F画
             J001129.Text = String.Format("{0:###,###,###,##0}", CDec(J001129.Text))
         End If
         J001229.Text = StrConv(J001229.Text, vbNarrow, 0)
-        If Not IsNumeric(J001229.Text) Then
+        If Not Decimal.TryParse(J001229.Text, Nothing) Then
             J001229.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1360,7 +1360,7 @@ Partial Public Class J070221F画
             J001229.Text = String.Format("{0:###,###,###,##0}", CDec(J001229.Text))
         End If
         J001429.Text = StrConv(J001429.Text, vbNarrow, 0)
-        If Not IsNumeric(J001429.Text) Then
+        If Not Decimal.TryParse(J001429.Text, Nothing) Then
             J001429.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1370,7 +1370,7 @@ Partial Public Class J070221F画
             J001429.Text = String.Format("{0:###,###,###,##0}", CDec(J001429.Text))
         End If
         J001529.Text = StrConv(J001529.Text, vbNarrow, 0)
-        If Not IsNumeric(J001529.Text) Then
+        If Not Decimal.TryParse(J001529.Text, Nothing) Then
             J001529.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1380,7 +1380,7 @@ Partial Public Class J070221F画
             J001529.Text = String.Format("{0:###,###,###,##0}", CDec(J001529.Text))
         End If
         J001130.Text = StrConv(J001130.Text, vbNarrow, 0)
-        If Not IsNumeric(J001130.Text) Then
+        If Not Decimal.TryParse(J001130.Text, Nothing) Then
             J001130.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1390,7 +1390,7 @@ Partial Public Class J070221F画
             J001130.Text = String.Format("{0:###,###,###,##0}", CDec(J001130.Text))
         End If
         J001230.Text = StrConv(J001230.Text, vbNarrow, 0)
-        If Not IsNumeric(J001230.Text) Then
+        If Not Decimal.TryParse(J001230.Text, Nothing) Then
             J001230.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1400,7 +1400,7 @@ Partial Public Class J070221F画
             J001230.Text = String.Format("{0:###,###,###,##0}", CDec(J001230.Text))
         End If
         J001430.Text = StrConv(J001430.Text, vbNarrow, 0)
-        If Not IsNumeric(J001430.Text) Then
+        If Not Decimal.TryParse(J001430.Text, Nothing) Then
             J001430.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1410,7 +1410,7 @@ Partial Public Class J070221F画
             J001430.Text = String.Format("{0:###,###,###,##0}", CDec(J001430.Text))
         End If
         J001530.Text = StrConv(J001530.Text, vbNarrow, 0)
-        If Not IsNumeric(J001530.Text) Then
+        If Not Decimal.TryParse(J001530.Text, Nothing) Then
             J001530.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1420,7 +1420,7 @@ Partial Public Class J070221F画
             J001530.Text = String.Format("{0:###,###,###,##0}", CDec(J001530.Text))
         End If
         J001131.Text = StrConv(J001131.Text, vbNarrow, 0)
-        If Not IsNumeric(J001131.Text) Then
+        If Not Decimal.TryParse(J001131.Text, Nothing) Then
             J001131.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1430,7 +1430,7 @@ Partial Public Class J070221F画
             J001131.Text = String.Format("{0:###,###,###,##0}", CDec(J001131.Text))
         End If
         J001231.Text = StrConv(J001231.Text, vbNarrow, 0)
-        If Not IsNumeric(J001231.Text) Then
+        If Not Decimal.TryParse(J001231.Text, Nothing) Then
             J001231.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1440,7 +1440,7 @@ Partial Public Class J070221F画
             J001231.Text = String.Format("{0:###,###,###,##0}", CDec(J001231.Text))
         End If
         J001431.Text = StrConv(J001431.Text, vbNarrow, 0)
-        If Not IsNumeric(J001431.Text) Then
+        If Not Decimal.TryParse(J001431.Text, Nothing) Then
             J001431.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1450,7 +1450,7 @@ Partial Public Class J070221F画
             J001431.Text = String.Format("{0:###,###,###,##0}", CDec(J001431.Text))
         End If
         J001531.Text = StrConv(J001531.Text, vbNarrow, 0)
-        If Not IsNumeric(J001531.Text) Then
+        If Not Decimal.TryParse(J001531.Text, Nothing) Then
             J001531.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1460,7 +1460,7 @@ Partial Public Class J070221F画
             J001531.Text = String.Format("{0:###,###,###,##0}", CDec(J001531.Text))
         End If
         J001132.Text = StrConv(J001132.Text, vbNarrow, 0)
-        If Not IsNumeric(J001132.Text) Then
+        If Not Decimal.TryParse(J001132.Text, Nothing) Then
             J001132.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1470,7 +1470,7 @@ Partial Public Class J070221F画
             J001132.Text = String.Format("{0:###,###,###,##0}", CDec(J001132.Text))
         End If
         J001232.Text = StrConv(J001232.Text, vbNarrow, 0)
-        If Not IsNumeric(J001232.Text) Then
+        If Not Decimal.TryParse(J001232.Text, Nothing) Then
             J001232.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1480,7 +1480,7 @@ Partial Public Class J070221F画
             J001232.Text = String.Format("{0:###,###,###,##0}", CDec(J001232.Text))
         End If
         J001432.Text = StrConv(J001432.Text, vbNarrow, 0)
-        If Not IsNumeric(J001432.Text) Then
+        If Not Decimal.TryParse(J001432.Text, Nothing) Then
             J001432.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1490,7 +1490,7 @@ Partial Public Class J070221F画
             J001432.Text = String.Format("{0:###,###,###,##0}", CDec(J001432.Text))
         End If
         J001532.Text = StrConv(J001532.Text, vbNarrow, 0)
-        If Not IsNumeric(J001532.Text) Then
+        If Not Decimal.TryParse(J001532.Text, Nothing) Then
             J001532.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1500,7 +1500,7 @@ Partial Public Class J070221F画
             J001532.Text = String.Format("{0:###,###,###,##0}", CDec(J001532.Text))
         End If
         J001133.Text = StrConv(J001133.Text, vbNarrow, 0)
-        If Not IsNumeric(J001133.Text) Then
+        If Not Decimal.TryParse(J001133.Text, Nothing) Then
             J001133.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1510,7 +1510,7 @@ Partial Public Class J070221F画
             J001133.Text = String.Format("{0:###,###,###,##0}", CDec(J001133.Text))
         End If
         J001233.Text = StrConv(J001233.Text, vbNarrow, 0)
-        If Not IsNumeric(J001233.Text) Then
+        If Not Decimal.TryParse(J001233.Text, Nothing) Then
             J001233.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1520,7 +1520,7 @@ Partial Public Class J070221F画
             J001233.Text = String.Format("{0:###,###,###,##0}", CDec(J001233.Text))
         End If
         J001433.Text = StrConv(J001433.Text, vbNarrow, 0)
-        If Not IsNumeric(J001433.Text) Then
+        If Not Decimal.TryParse(J001433.Text, Nothing) Then
             J001433.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1530,7 +1530,7 @@ Partial Public Class J070221F画
             J001433.Text = String.Format("{0:###,###,###,##0}", CDec(J001433.Text))
         End If
         J001533.Text = StrConv(J001533.Text, vbNarrow, 0)
-        If Not IsNumeric(J001533.Text) Then
+        If Not Decimal.TryParse(J001533.Text, Nothing) Then
             J001533.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1540,7 +1540,7 @@ Partial Public Class J070221F画
             J001533.Text = String.Format("{0:###,###,###,##0}", CDec(J001533.Text))
         End If
         J001134.Text = StrConv(J001134.Text, vbNarrow, 0)
-        If Not IsNumeric(J001134.Text) Then
+        If Not Decimal.TryParse(J001134.Text, Nothing) Then
             J001134.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1550,7 +1550,7 @@ Partial Public Class J070221F画
             J001134.Text = String.Format("{0:###,###,###,##0}", CDec(J001134.Text))
         End If
         J001234.Text = StrConv(J001234.Text, vbNarrow, 0)
-        If Not IsNumeric(J001234.Text) Then
+        If Not Decimal.TryParse(J001234.Text, Nothing) Then
             J001234.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1560,7 +1560,7 @@ Partial Public Class J070221F画
             J001234.Text = String.Format("{0:###,###,###,##0}", CDec(J001234.Text))
         End If
         J001434.Text = StrConv(J001434.Text, vbNarrow, 0)
-        If Not IsNumeric(J001434.Text) Then
+        If Not Decimal.TryParse(J001434.Text, Nothing) Then
             J001434.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1570,7 +1570,7 @@ Partial Public Class J070221F画
             J001434.Text = String.Format("{0:###,###,###,##0}", CDec(J001434.Text))
         End If
         J001534.Text = StrConv(J001534.Text, vbNarrow, 0)
-        If Not IsNumeric(J001534.Text) Then
+        If Not Decimal.TryParse(J001534.Text, Nothing) Then
             J001534.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1580,7 +1580,7 @@ Partial Public Class J070221F画
             J001534.Text = String.Format("{0:###,###,###,##0}", CDec(J001534.Text))
         End If
         J001135.Text = StrConv(J001135.Text, vbNarrow, 0)
-        If Not IsNumeric(J001135.Text) Then
+        If Not Decimal.TryParse(J001135.Text, Nothing) Then
             J001135.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1590,7 +1590,7 @@ Partial Public Class J070221F画
             J001135.Text = String.Format("{0:###,###,###,##0}", CDec(J001135.Text))
         End If
         J001235.Text = StrConv(J001235.Text, vbNarrow, 0)
-        If Not IsNumeric(J001235.Text) Then
+        If Not Decimal.TryParse(J001235.Text, Nothing) Then
             J001235.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1600,7 +1600,7 @@ Partial Public Class J070221F画
             J001235.Text = String.Format("{0:###,###,###,##0}", CDec(J001235.Text))
         End If
         J001435.Text = StrConv(J001435.Text, vbNarrow, 0)
-        If Not IsNumeric(J001435.Text) Then
+        If Not Decimal.TryParse(J001435.Text, Nothing) Then
             J001435.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1610,7 +1610,7 @@ Partial Public Class J070221F画
             J001435.Text = String.Format("{0:###,###,###,##0}", CDec(J001435.Text))
         End If
         J001535.Text = StrConv(J001535.Text, vbNarrow, 0)
-        If Not IsNumeric(J001535.Text) Then
+        If Not Decimal.TryParse(J001535.Text, Nothing) Then
             J001535.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1620,7 +1620,7 @@ Partial Public Class J070221F画
             J001535.Text = String.Format("{0:###,###,###,##0}", CDec(J001535.Text))
         End If
         J001136.Text = StrConv(J001136.Text, vbNarrow, 0)
-        If Not IsNumeric(J001136.Text) Then
+        If Not Decimal.TryParse(J001136.Text, Nothing) Then
             J001136.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1630,7 +1630,7 @@ Partial Public Class J070221F画
             J001136.Text = String.Format("{0:###,###,###,##0}", CDec(J001136.Text))
         End If
         J001236.Text = StrConv(J001236.Text, vbNarrow, 0)
-        If Not IsNumeric(J001236.Text) Then
+        If Not Decimal.TryParse(J001236.Text, Nothing) Then
             J001236.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1640,7 +1640,7 @@ Partial Public Class J070221F画
             J001236.Text = String.Format("{0:###,###,###,##0}", CDec(J001236.Text))
         End If
         J001436.Text = StrConv(J001436.Text, vbNarrow, 0)
-        If Not IsNumeric(J001436.Text) Then
+        If Not Decimal.TryParse(J001436.Text, Nothing) Then
             J001436.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True
@@ -1650,7 +1650,7 @@ Partial Public Class J070221F画
             J001436.Text = String.Format("{0:###,###,###,##0}", CDec(J001436.Text))
         End If
         J001536.Text = StrConv(J001536.Text, vbNarrow, 0)
-        If Not IsNumeric(J001536.Text) Then
+        If Not Decimal.TryParse(J001536.Text, Nothing) Then
             J001536.Text = 0
             If Not rErrFlg Then
                 rErrFlg = True

@@ -25,7 +25,7 @@ Partial Public Class J07022F画
         ' digits, so this order matters. The narrowed text is written back to the box even when it
         ' turns out not to be numeric. An empty box is not numeric, so a blank entry counts as an
         ' error like any other text.
-        If Not IsNumeric(J001101.Text) Then
+        If Not Decimal.TryParse(J001101.Text, Nothing) Then
             ' Assigning the integer 0 to Text relies on implicit conversion and leaves "0" in the
             ' box, so the user's entry is discarded rather than kept for correction. For example,
             ' "１２ab" narrows to "12ab", fails the test and becomes "0". A second call on the same
@@ -56,7 +56,7 @@ Partial Public Class J07022F画
         ' First 時間(分) box. It gets the same narrowing, zeroing and formatting as the 数量 box. No
         ' range is enforced, so any numeric value passes, including a negative one; 1500 minutes
         ' is shown as "1,500".
-        If Not IsNumeric(J001201.Text) Then
+        If Not Decimal.TryParse(J001201.Text, Nothing) Then
             J001201.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -70,7 +70,7 @@ Partial Public Class J07022F画
         J001401.Text = StrConv(J001401.Text, VbStrConv.Narrow)
         ' First 休憩 box. It is checked on its own and is not compared with the 時間(分) box of the
         ' same row.
-        If Not IsNumeric(J001401.Text) Then
+        If Not Decimal.TryParse(J001401.Text, Nothing) Then
             J001401.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -84,7 +84,7 @@ Partial Public Class J07022F画
         J001501.Text = StrConv(J001501.Text, VbStrConv.Narrow)
         ' First 合計重量 box. The format below drops fractions, so a weight typed as "12.4" is written
         ' back as "12" and any later reader of this box sees the rounded value.
-        If Not IsNumeric(J001501.Text) Then
+        If Not Decimal.TryParse(J001501.Text, Nothing) Then
             J001501.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -98,7 +98,7 @@ Partial Public Class J07022F画
         J001601.Text = StrConv(J001601.Text, VbStrConv.Narrow)
         ' First 合計ケース box. Rows 01 to 18 each check this column. Rows 19 to 36 have no J0016xx
         ' check in this method.
-        If Not IsNumeric(J001601.Text) Then
+        If Not Decimal.TryParse(J001601.Text, Nothing) Then
             J001601.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -112,7 +112,7 @@ Partial Public Class J07022F画
         J001102.Text = StrConv(J001102.Text, VbStrConv.Narrow)
         ' Row 02 starts here, and every later row repeats the same steps in the same order. A
         ' failure in this row takes focus only when every box in row 01 passed.
-        If Not IsNumeric(J001102.Text) Then
+        If Not Decimal.TryParse(J001102.Text, Nothing) Then
             J001102.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -124,7 +124,7 @@ Partial Public Class J07022F画
 
         '時間(分)
         J001202.Text = StrConv(J001202.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001202.Text) Then
+        If Not Decimal.TryParse(J001202.Text, Nothing) Then
             J001202.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -136,7 +136,7 @@ Partial Public Class J07022F画
 
         '休憩
         J001402.Text = StrConv(J001402.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001402.Text) Then
+        If Not Decimal.TryParse(J001402.Text, Nothing) Then
             J001402.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -148,7 +148,7 @@ Partial Public Class J07022F画
 
         '合計重量
         J001502.Text = StrConv(J001502.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001502.Text) Then
+        If Not Decimal.TryParse(J001502.Text, Nothing) Then
             J001502.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -160,7 +160,7 @@ Partial Public Class J07022F画
 
         '合計ケース
         J001602.Text = StrConv(J001602.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001602.Text) Then
+        If Not Decimal.TryParse(J001602.Text, Nothing) Then
             J001602.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -172,7 +172,7 @@ Partial Public Class J07022F画
 
         '数量
         J001103.Text = StrConv(J001103.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001103.Text) Then
+        If Not Decimal.TryParse(J001103.Text, Nothing) Then
             J001103.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -184,7 +184,7 @@ Partial Public Class J07022F画
 
         '時間(分)
         J001203.Text = StrConv(J001203.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001203.Text) Then
+        If Not Decimal.TryParse(J001203.Text, Nothing) Then
             J001203.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -196,7 +196,7 @@ Partial Public Class J07022F画
 
         '休憩
         J001403.Text = StrConv(J001403.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001403.Text) Then
+        If Not Decimal.TryParse(J001403.Text, Nothing) Then
             J001403.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -208,7 +208,7 @@ Partial Public Class J07022F画
 
         '合計重量
         J001503.Text = StrConv(J001503.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001503.Text) Then
+        If Not Decimal.TryParse(J001503.Text, Nothing) Then
             J001503.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -220,7 +220,7 @@ Partial Public Class J07022F画
 
         '合計ケース
         J001603.Text = StrConv(J001603.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001603.Text) Then
+        If Not Decimal.TryParse(J001603.Text, Nothing) Then
             J001603.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -232,7 +232,7 @@ Partial Public Class J07022F画
 
         '数量
         J001104.Text = StrConv(J001104.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001104.Text) Then
+        If Not Decimal.TryParse(J001104.Text, Nothing) Then
             J001104.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -244,7 +244,7 @@ Partial Public Class J07022F画
 
         '時間(分)
         J001204.Text = StrConv(J001204.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001204.Text) Then
+        If Not Decimal.TryParse(J001204.Text, Nothing) Then
             J001204.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -256,7 +256,7 @@ Partial Public Class J07022F画
 
         '休憩
         J001404.Text = StrConv(J001404.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001404.Text) Then
+        If Not Decimal.TryParse(J001404.Text, Nothing) Then
             J001404.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -268,7 +268,7 @@ Partial Public Class J07022F画
 
         '合計重量
         J001504.Text = StrConv(J001504.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001504.Text) Then
+        If Not Decimal.TryParse(J001504.Text, Nothing) Then
             J001504.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -280,7 +280,7 @@ Partial Public Class J07022F画
 
         '合計ケース
         J001604.Text = StrConv(J001604.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001604.Text) Then
+        If Not Decimal.TryParse(J001604.Text, Nothing) Then
             J001604.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -292,7 +292,7 @@ Partial Public Class J07022F画
 
         '数量
         J001105.Text = StrConv(J001105.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001105.Text) Then
+        If Not Decimal.TryParse(J001105.Text, Nothing) Then
             J001105.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -304,7 +304,7 @@ Partial Public Class J07022F画
 
         '時間(分)
         J001205.Text = StrConv(J001205.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001205.Text) Then
+        If Not Decimal.TryParse(J001205.Text, Nothing) Then
             J001205.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -316,7 +316,7 @@ Partial Public Class J07022F画
 
         '休憩
         J001405.Text = StrConv(J001405.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001405.Text) Then
+        If Not Decimal.TryParse(J001405.Text, Nothing) Then
             J001405.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -328,7 +328,7 @@ Partial Public Class J07022F画
 
         '合計重量
         J001505.Text = StrConv(J001505.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001505.Text) Then
+        If Not Decimal.TryParse(J001505.Text, Nothing) Then
             J001505.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -340,7 +340,7 @@ Partial Public Class J07022F画
 
         '合計ケース
         J001605.Text = StrConv(J001605.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001605.Text) Then
+        If Not Decimal.TryParse(J001605.Text, Nothing) Then
             J001605.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -352,7 +352,7 @@ Partial Public Class J07022F画
 
         '数量
         J001106.Text = StrConv(J001106.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001106.Text) Then
+        If Not Decimal.TryParse(J001106.Text, Nothing) Then
             J001106.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -364,7 +364,7 @@ Partial Public Class J07022F画
 
         '時間(分)
         J001206.Text = StrConv(J001206.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001206.Text) Then
+        If Not Decimal.TryParse(J001206.Text, Nothing) Then
             J001206.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -376,7 +376,7 @@ Partial Public Class J07022F画
 
         '休憩
         J001406.Text = StrConv(J001406.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001406.Text) Then
+        If Not Decimal.TryParse(J001406.Text, Nothing) Then
             J001406.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -388,7 +388,7 @@ Partial Public Class J07022F画
 
         '合計重量
         J001506.Text = StrConv(J001506.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001506.Text) Then
+        If Not Decimal.TryParse(J001506.Text, Nothing) Then
             J001506.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -400,7 +400,7 @@ Partial Public Class J07022F画
 
         '合計ケース
         J001606.Text = StrConv(J001606.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001606.Text) Then
+        If Not Decimal.TryParse(J001606.Text, Nothing) Then
             J001606.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -412,7 +412,7 @@ Partial Public Class J07022F画
 
         '数量
         J001107.Text = StrConv(J001107.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001107.Text) Then
+        If Not Decimal.TryParse(J001107.Text, Nothing) Then
             J001107.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -424,7 +424,7 @@ Partial Public Class J07022F画
 
         '時間(分)
         J001207.Text = StrConv(J001207.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001207.Text) Then
+        If Not Decimal.TryParse(J001207.Text, Nothing) Then
             J001207.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -436,7 +436,7 @@ Partial Public Class J07022F画
 
         '休憩
         J001407.Text = StrConv(J001407.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001407.Text) Then
+        If Not Decimal.TryParse(J001407.Text, Nothing) Then
             J001407.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -448,7 +448,7 @@ Partial Public Class J07022F画
 
         '合計重量
         J001507.Text = StrConv(J001507.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001507.Text) Then
+        If Not Decimal.TryParse(J001507.Text, Nothing) Then
             J001507.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -460,7 +460,7 @@ Partial Public Class J07022F画
 
         '合計ケース
         J001607.Text = StrConv(J001607.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001607.Text) Then
+        If Not Decimal.TryParse(J001607.Text, Nothing) Then
             J001607.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -472,7 +472,7 @@ Partial Public Class J07022F画
 
         '数量
         J001108.Text = StrConv(J001108.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001108.Text) Then
+        If Not Decimal.TryParse(J001108.Text, Nothing) Then
             J001108.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -484,7 +484,7 @@ Partial Public Class J07022F画
 
         '時間(分)
         J001208.Text = StrConv(J001208.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001208.Text) Then
+        If Not Decimal.TryParse(J001208.Text, Nothing) Then
             J001208.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -496,7 +496,7 @@ Partial Public Class J07022F画
 
         '休憩
         J001408.Text = StrConv(J001408.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001408.Text) Then
+        If Not Decimal.TryParse(J001408.Text, Nothing) Then
             J001408.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -508,7 +508,7 @@ Partial Public Class J07022F画
 
         '合計重量
         J001508.Text = StrConv(J001508.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001508.Text) Then
+        If Not Decimal.TryParse(J001508.Text, Nothing) Then
             J001508.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -520,7 +520,7 @@ Partial Public Class J07022F画
 
         '合計ケース
         J001608.Text = StrConv(J001608.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001608.Text) Then
+        If Not Decimal.TryParse(J001608.Text, Nothing) Then
             J001608.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -532,7 +532,7 @@ Partial Public Class J07022F画
 
         '数量
         J001109.Text = StrConv(J001109.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001109.Text) Then
+        If Not Decimal.TryParse(J001109.Text, Nothing) Then
             J001109.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -544,7 +544,7 @@ Partial Public Class J07022F画
 
         '時間(分)
         J001209.Text = StrConv(J001209.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001209.Text) Then
+        If Not Decimal.TryParse(J001209.Text, Nothing) Then
             J001209.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -556,7 +556,7 @@ Partial Public Class J07022F画
 
         '休憩
         J001409.Text = StrConv(J001409.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001409.Text) Then
+        If Not Decimal.TryParse(J001409.Text, Nothing) Then
             J001409.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -568,7 +568,7 @@ Partial Public Class J07022F画
 
         '合計重量
         J001509.Text = StrConv(J001509.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001509.Text) Then
+        If Not Decimal.TryParse(J001509.Text, Nothing) Then
             J001509.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -580,7 +580,7 @@ Partial Public Class J07022F画
 
         '合計ケース
         J001609.Text = StrConv(J001609.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001609.Text) Then
+        If Not Decimal.TryParse(J001609.Text, Nothing) Then
             J001609.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -592,7 +592,7 @@ Partial Public Class J07022F画
 
         '数量
         J001110.Text = StrConv(J001110.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001110.Text) Then
+        If Not Decimal.TryParse(J001110.Text, Nothing) Then
             J001110.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -604,7 +604,7 @@ Partial Public Class J07022F画
 
         '時間(分)
         J001210.Text = StrConv(J001210.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001210.Text) Then
+        If Not Decimal.TryParse(J001210.Text, Nothing) Then
             J001210.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -616,7 +616,7 @@ Partial Public Class J07022F画
 
         '休憩
         J001410.Text = StrConv(J001410.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001410.Text) Then
+        If Not Decimal.TryParse(J001410.Text, Nothing) Then
             J001410.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -628,7 +628,7 @@ Partial Public Class J07022F画
 
         '合計重量
         J001510.Text = StrConv(J001510.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001510.Text) Then
+        If Not Decimal.TryParse(J001510.Text, Nothing) Then
             J001510.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -640,7 +640,7 @@ Partial Public Class J07022F画
 
         '合計ケース
         J001610.Text = StrConv(J001610.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001610.Text) Then
+        If Not Decimal.TryParse(J001610.Text, Nothing) Then
             J001610.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -652,7 +652,7 @@ Partial Public Class J07022F画
 
         '数量
         J001111.Text = StrConv(J001111.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001111.Text) Then
+        If Not Decimal.TryParse(J001111.Text, Nothing) Then
             J001111.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -664,7 +664,7 @@ Partial Public Class J07022F画
 
         '時間(分)
         J001211.Text = StrConv(J001211.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001211.Text) Then
+        If Not Decimal.TryParse(J001211.Text, Nothing) Then
             J001211.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -676,7 +676,7 @@ Partial Public Class J07022F画
 
         '休憩
         J001411.Text = StrConv(J001411.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001411.Text) Then
+        If Not Decimal.TryParse(J001411.Text, Nothing) Then
             J001411.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -688,7 +688,7 @@ Partial Public Class J07022F画
 
         '合計重量
         J001511.Text = StrConv(J001511.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001511.Text) Then
+        If Not Decimal.TryParse(J001511.Text, Nothing) Then
             J001511.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -700,7 +700,7 @@ Partial Public Class J07022F画
 
         '合計ケース
         J001611.Text = StrConv(J001611.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001611.Text) Then
+        If Not Decimal.TryParse(J001611.Text, Nothing) Then
             J001611.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -712,7 +712,7 @@ Partial Public Class J07022F画
 
         '数量
         J001112.Text = StrConv(J001112.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001112.Text) Then
+        If Not Decimal.TryParse(J001112.Text, Nothing) Then
             J001112.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -724,7 +724,7 @@ Partial Public Class J07022F画
 
         '時間(分)
         J001212.Text = StrConv(J001212.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001212.Text) Then
+        If Not Decimal.TryParse(J001212.Text, Nothing) Then
             J001212.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -736,7 +736,7 @@ Partial Public Class J07022F画
 
         '休憩
         J001412.Text = StrConv(J001412.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001412.Text) Then
+        If Not Decimal.TryParse(J001412.Text, Nothing) Then
             J001412.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -748,7 +748,7 @@ Partial Public Class J07022F画
 
         '合計重量
         J001512.Text = StrConv(J001512.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001512.Text) Then
+        If Not Decimal.TryParse(J001512.Text, Nothing) Then
             J001512.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -760,7 +760,7 @@ Partial Public Class J07022F画
 
         '合計ケース
         J001612.Text = StrConv(J001612.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001612.Text) Then
+        If Not Decimal.TryParse(J001612.Text, Nothing) Then
             J001612.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -772,7 +772,7 @@ Partial Public Class J07022F画
 
         '数量
         J001113.Text = StrConv(J001113.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001113.Text) Then
+        If Not Decimal.TryParse(J001113.Text, Nothing) Then
             J001113.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -784,7 +784,7 @@ Partial Public Class J07022F画
 
         '時間(分)
         J001213.Text = StrConv(J001213.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001213.Text) Then
+        If Not Decimal.TryParse(J001213.Text, Nothing) Then
             J001213.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -796,7 +796,7 @@ Partial Public Class J07022F画
 
         '休憩
         J001413.Text = StrConv(J001413.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001413.Text) Then
+        If Not Decimal.TryParse(J001413.Text, Nothing) Then
             J001413.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -808,7 +808,7 @@ Partial Public Class J07022F画
 
         '合計重量
         J001513.Text = StrConv(J001513.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001513.Text) Then
+        If Not Decimal.TryParse(J001513.Text, Nothing) Then
             J001513.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -820,7 +820,7 @@ Partial Public Class J07022F画
 
         '合計ケース
         J001613.Text = StrConv(J001613.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001613.Text) Then
+        If Not Decimal.TryParse(J001613.Text, Nothing) Then
             J001613.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -832,7 +832,7 @@ Partial Public Class J07022F画
 
         '数量
         J001114.Text = StrConv(J001114.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001114.Text) Then
+        If Not Decimal.TryParse(J001114.Text, Nothing) Then
             J001114.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -844,7 +844,7 @@ Partial Public Class J07022F画
 
         '時間(分)
         J001214.Text = StrConv(J001214.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001214.Text) Then
+        If Not Decimal.TryParse(J001214.Text, Nothing) Then
             J001214.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -856,7 +856,7 @@ Partial Public Class J07022F画
 
         '休憩
         J001414.Text = StrConv(J001414.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001414.Text) Then
+        If Not Decimal.TryParse(J001414.Text, Nothing) Then
             J001414.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -868,7 +868,7 @@ Partial Public Class J07022F画
 
         '合計重量
         J001514.Text = StrConv(J001514.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001514.Text) Then
+        If Not Decimal.TryParse(J001514.Text, Nothing) Then
             J001514.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -880,7 +880,7 @@ Partial Public Class J07022F画
 
         '合計ケース
         J001614.Text = StrConv(J001614.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001614.Text) Then
+        If Not Decimal.TryParse(J001614.Text, Nothing) Then
             J001614.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -892,7 +892,7 @@ Partial Public Class J07022F画
 
         '数量
         J001115.Text = StrConv(J001115.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001115.Text) Then
+        If Not Decimal.TryParse(J001115.Text, Nothing) Then
             J001115.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -904,7 +904,7 @@ Partial Public Class J07022F画
 
         '時間(分)
         J001215.Text = StrConv(J001215.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001215.Text) Then
+        If Not Decimal.TryParse(J001215.Text, Nothing) Then
             J001215.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -916,7 +916,7 @@ Partial Public Class J07022F画
 
         '休憩
         J001415.Text = StrConv(J001415.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001415.Text) Then
+        If Not Decimal.TryParse(J001415.Text, Nothing) Then
             J001415.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -928,7 +928,7 @@ Partial Public Class J07022F画
 
         '合計重量
         J001515.Text = StrConv(J001515.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001515.Text) Then
+        If Not Decimal.TryParse(J001515.Text, Nothing) Then
             J001515.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -940,7 +940,7 @@ Partial Public Class J07022F画
 
         '合計ケース
         J001615.Text = StrConv(J001615.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001615.Text) Then
+        If Not Decimal.TryParse(J001615.Text, Nothing) Then
             J001615.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -952,7 +952,7 @@ Partial Public Class J07022F画
 
         '数量
         J001116.Text = StrConv(J001116.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001116.Text) Then
+        If Not Decimal.TryParse(J001116.Text, Nothing) Then
             J001116.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -964,7 +964,7 @@ Partial Public Class J07022F画
 
         '時間(分)
         J001216.Text = StrConv(J001216.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001216.Text) Then
+        If Not Decimal.TryParse(J001216.Text, Nothing) Then
             J001216.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -976,7 +976,7 @@ Partial Public Class J07022F画
 
         '休憩
         J001416.Text = StrConv(J001416.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001416.Text) Then
+        If Not Decimal.TryParse(J001416.Text, Nothing) Then
             J001416.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -988,7 +988,7 @@ Partial Public Class J07022F画
 
         '合計重量
         J001516.Text = StrConv(J001516.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001516.Text) Then
+        If Not Decimal.TryParse(J001516.Text, Nothing) Then
             J001516.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1000,7 +1000,7 @@ Partial Public Class J07022F画
 
         '合計ケース
         J001616.Text = StrConv(J001616.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001616.Text) Then
+        If Not Decimal.TryParse(J001616.Text, Nothing) Then
             J001616.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1012,7 +1012,7 @@ Partial Public Class J07022F画
 
         '数量
         J001117.Text = StrConv(J001117.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001117.Text) Then
+        If Not Decimal.TryParse(J001117.Text, Nothing) Then
             J001117.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1024,7 +1024,7 @@ Partial Public Class J07022F画
 
         '時間(分)
         J001217.Text = StrConv(J001217.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001217.Text) Then
+        If Not Decimal.TryParse(J001217.Text, Nothing) Then
             J001217.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1036,7 +1036,7 @@ Partial Public Class J07022F画
 
         '休憩
         J001417.Text = StrConv(J001417.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001417.Text) Then
+        If Not Decimal.TryParse(J001417.Text, Nothing) Then
             J001417.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1048,7 +1048,7 @@ Partial Public Class J07022F画
 
         '合計重量
         J001517.Text = StrConv(J001517.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001517.Text) Then
+        If Not Decimal.TryParse(J001517.Text, Nothing) Then
             J001517.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1060,7 +1060,7 @@ Partial Public Class J07022F画
 
         '合計ケース
         J001617.Text = StrConv(J001617.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001617.Text) Then
+        If Not Decimal.TryParse(J001617.Text, Nothing) Then
             J001617.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1072,7 +1072,7 @@ Partial Public Class J07022F画
 
         '数量
         J001118.Text = StrConv(J001118.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001118.Text) Then
+        If Not Decimal.TryParse(J001118.Text, Nothing) Then
             J001118.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1084,7 +1084,7 @@ Partial Public Class J07022F画
 
         '時間(分)
         J001218.Text = StrConv(J001218.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001218.Text) Then
+        If Not Decimal.TryParse(J001218.Text, Nothing) Then
             J001218.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1096,7 +1096,7 @@ Partial Public Class J07022F画
 
         '休憩
         J001418.Text = StrConv(J001418.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001418.Text) Then
+        If Not Decimal.TryParse(J001418.Text, Nothing) Then
             J001418.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1108,7 +1108,7 @@ Partial Public Class J07022F画
 
         '合計重量
         J001518.Text = StrConv(J001518.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001518.Text) Then
+        If Not Decimal.TryParse(J001518.Text, Nothing) Then
             J001518.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1120,7 +1120,7 @@ Partial Public Class J07022F画
 
         '合計ケース
         J001618.Text = StrConv(J001618.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001618.Text) Then
+        If Not Decimal.TryParse(J001618.Text, Nothing) Then
             J001618.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1134,7 +1134,7 @@ Partial Public Class J07022F画
         J001119.Text = StrConv(J001119.Text, VbStrConv.Narrow)
         ' From row 19 on, each row has four checks: 数量, 時間(分), 休憩 and 合計重量. This method reads and
         ' rewrites no J0016xx box for rows 19 to 36.
-        If Not IsNumeric(J001119.Text) Then
+        If Not Decimal.TryParse(J001119.Text, Nothing) Then
             J001119.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1146,7 +1146,7 @@ Partial Public Class J07022F画
 
         '時間(分)
         J001219.Text = StrConv(J001219.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001219.Text) Then
+        If Not Decimal.TryParse(J001219.Text, Nothing) Then
             J001219.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1158,7 +1158,7 @@ Partial Public Class J07022F画
 
         '休憩
         J001419.Text = StrConv(J001419.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001419.Text) Then
+        If Not Decimal.TryParse(J001419.Text, Nothing) Then
             J001419.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1170,7 +1170,7 @@ Partial Public Class J07022F画
 
         '合計重量
         J001519.Text = StrConv(J001519.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001519.Text) Then
+        If Not Decimal.TryParse(J001519.Text, Nothing) Then
             J001519.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1184,7 +1184,7 @@ Partial Public Class J07022F画
         J001120.Text = StrConv(J001120.Text, VbStrConv.Narrow)
         ' Row 20 follows directly after 合計重量 of row 19. The four-box pattern continues through row
         ' 36.
-        If Not IsNumeric(J001120.Text) Then
+        If Not Decimal.TryParse(J001120.Text, Nothing) Then
             J001120.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1196,7 +1196,7 @@ Partial Public Class J07022F画
 
         '時間(分)
         J001220.Text = StrConv(J001220.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001220.Text) Then
+        If Not Decimal.TryParse(J001220.Text, Nothing) Then
             J001220.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1208,7 +1208,7 @@ Partial Public Class J07022F画
 
         '休憩
         J001420.Text = StrConv(J001420.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001420.Text) Then
+        If Not Decimal.TryParse(J001420.Text, Nothing) Then
             J001420.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1220,7 +1220,7 @@ Partial Public Class J07022F画
 
         '合計重量
         J001520.Text = StrConv(J001520.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001520.Text) Then
+        If Not Decimal.TryParse(J001520.Text, Nothing) Then
             J001520.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1232,7 +1232,7 @@ Partial Public Class J07022F画
 
         '数量
         J001121.Text = StrConv(J001121.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001121.Text) Then
+        If Not Decimal.TryParse(J001121.Text, Nothing) Then
             J001121.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1244,7 +1244,7 @@ Partial Public Class J07022F画
 
         '時間(分)
         J001221.Text = StrConv(J001221.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001221.Text) Then
+        If Not Decimal.TryParse(J001221.Text, Nothing) Then
             J001221.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1256,7 +1256,7 @@ Partial Public Class J07022F画
 
         '休憩
         J001421.Text = StrConv(J001421.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001421.Text) Then
+        If Not Decimal.TryParse(J001421.Text, Nothing) Then
             J001421.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1268,7 +1268,7 @@ Partial Public Class J07022F画
 
         '合計重量
         J001521.Text = StrConv(J001521.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001521.Text) Then
+        If Not Decimal.TryParse(J001521.Text, Nothing) Then
             J001521.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1280,7 +1280,7 @@ Partial Public Class J07022F画
 
         '数量
         J001122.Text = StrConv(J001122.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001122.Text) Then
+        If Not Decimal.TryParse(J001122.Text, Nothing) Then
             J001122.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1292,7 +1292,7 @@ Partial Public Class J07022F画
 
         '時間(分)
         J001222.Text = StrConv(J001222.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001222.Text) Then
+        If Not Decimal.TryParse(J001222.Text, Nothing) Then
             J001222.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1304,7 +1304,7 @@ Partial Public Class J07022F画
 
         '休憩
         J001422.Text = StrConv(J001422.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001422.Text) Then
+        If Not Decimal.TryParse(J001422.Text, Nothing) Then
             J001422.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1316,7 +1316,7 @@ Partial Public Class J07022F画
 
         '合計重量
         J001522.Text = StrConv(J001522.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001522.Text) Then
+        If Not Decimal.TryParse(J001522.Text, Nothing) Then
             J001522.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1328,7 +1328,7 @@ Partial Public Class J07022F画
 
         '数量
         J001123.Text = StrConv(J001123.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001123.Text) Then
+        If Not Decimal.TryParse(J001123.Text, Nothing) Then
             J001123.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1340,7 +1340,7 @@ Partial Public Class J07022F画
 
         '時間(分)
         J001223.Text = StrConv(J001223.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001223.Text) Then
+        If Not Decimal.TryParse(J001223.Text, Nothing) Then
             J001223.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1352,7 +1352,7 @@ Partial Public Class J07022F画
 
         '休憩
         J001423.Text = StrConv(J001423.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001423.Text) Then
+        If Not Decimal.TryParse(J001423.Text, Nothing) Then
             J001423.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1364,7 +1364,7 @@ Partial Public Class J07022F画
 
         '合計重量
         J001523.Text = StrConv(J001523.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001523.Text) Then
+        If Not Decimal.TryParse(J001523.Text, Nothing) Then
             J001523.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1376,7 +1376,7 @@ Partial Public Class J07022F画
 
         '数量
         J001124.Text = StrConv(J001124.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001124.Text) Then
+        If Not Decimal.TryParse(J001124.Text, Nothing) Then
             J001124.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1388,7 +1388,7 @@ Partial Public Class J07022F画
 
         '時間(分)
         J001224.Text = StrConv(J001224.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001224.Text) Then
+        If Not Decimal.TryParse(J001224.Text, Nothing) Then
             J001224.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1400,7 +1400,7 @@ Partial Public Class J07022F画
 
         '休憩
         J001424.Text = StrConv(J001424.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001424.Text) Then
+        If Not Decimal.TryParse(J001424.Text, Nothing) Then
             J001424.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1412,7 +1412,7 @@ Partial Public Class J07022F画
 
         '合計重量
         J001524.Text = StrConv(J001524.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001524.Text) Then
+        If Not Decimal.TryParse(J001524.Text, Nothing) Then
             J001524.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1424,7 +1424,7 @@ Partial Public Class J07022F画
 
         '数量
         J001125.Text = StrConv(J001125.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001125.Text) Then
+        If Not Decimal.TryParse(J001125.Text, Nothing) Then
             J001125.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1436,7 +1436,7 @@ Partial Public Class J07022F画
 
         '時間(分)
         J001225.Text = StrConv(J001225.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001225.Text) Then
+        If Not Decimal.TryParse(J001225.Text, Nothing) Then
             J001225.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1448,7 +1448,7 @@ Partial Public Class J07022F画
 
         '休憩
         J001425.Text = StrConv(J001425.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001425.Text) Then
+        If Not Decimal.TryParse(J001425.Text, Nothing) Then
             J001425.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1460,7 +1460,7 @@ Partial Public Class J07022F画
 
         '合計重量
         J001525.Text = StrConv(J001525.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001525.Text) Then
+        If Not Decimal.TryParse(J001525.Text, Nothing) Then
             J001525.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1472,7 +1472,7 @@ Partial Public Class J07022F画
 
         '数量
         J001126.Text = StrConv(J001126.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001126.Text) Then
+        If Not Decimal.TryParse(J001126.Text, Nothing) Then
             J001126.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1484,7 +1484,7 @@ Partial Public Class J07022F画
 
         '時間(分)
         J001226.Text = StrConv(J001226.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001226.Text) Then
+        If Not Decimal.TryParse(J001226.Text, Nothing) Then
             J001226.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1496,7 +1496,7 @@ Partial Public Class J07022F画
 
         '休憩
         J001426.Text = StrConv(J001426.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001426.Text) Then
+        If Not Decimal.TryParse(J001426.Text, Nothing) Then
             J001426.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1508,7 +1508,7 @@ Partial Public Class J07022F画
 
         '合計重量
         J001526.Text = StrConv(J001526.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001526.Text) Then
+        If Not Decimal.TryParse(J001526.Text, Nothing) Then
             J001526.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1520,7 +1520,7 @@ Partial Public Class J07022F画
 
         '数量
         J001127.Text = StrConv(J001127.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001127.Text) Then
+        If Not Decimal.TryParse(J001127.Text, Nothing) Then
             J001127.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1532,7 +1532,7 @@ Partial Public Class J07022F画
 
         '時間(分)
         J001227.Text = StrConv(J001227.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001227.Text) Then
+        If Not Decimal.TryParse(J001227.Text, Nothing) Then
             J001227.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1544,7 +1544,7 @@ Partial Public Class J07022F画
 
         '休憩
         J001427.Text = StrConv(J001427.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001427.Text) Then
+        If Not Decimal.TryParse(J001427.Text, Nothing) Then
             J001427.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1556,7 +1556,7 @@ Partial Public Class J07022F画
 
         '合計重量
         J001527.Text = StrConv(J001527.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001527.Text) Then
+        If Not Decimal.TryParse(J001527.Text, Nothing) Then
             J001527.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1568,7 +1568,7 @@ Partial Public Class J07022F画
 
         '数量
         J001128.Text = StrConv(J001128.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001128.Text) Then
+        If Not Decimal.TryParse(J001128.Text, Nothing) Then
             J001128.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1580,7 +1580,7 @@ Partial Public Class J07022F画
 
         '時間(分)
         J001228.Text = StrConv(J001228.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001228.Text) Then
+        If Not Decimal.TryParse(J001228.Text, Nothing) Then
             J001228.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1592,7 +1592,7 @@ Partial Public Class J07022F画
 
         '休憩
         J001428.Text = StrConv(J001428.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001428.Text) Then
+        If Not Decimal.TryParse(J001428.Text, Nothing) Then
             J001428.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1604,7 +1604,7 @@ Partial Public Class J07022F画
 
         '合計重量
         J001528.Text = StrConv(J001528.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001528.Text) Then
+        If Not Decimal.TryParse(J001528.Text, Nothing) Then
             J001528.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1616,7 +1616,7 @@ Partial Public Class J07022F画
 
         '数量
         J001129.Text = StrConv(J001129.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001129.Text) Then
+        If Not Decimal.TryParse(J001129.Text, Nothing) Then
             J001129.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1628,7 +1628,7 @@ Partial Public Class J07022F画
 
         '時間(分)
         J001229.Text = StrConv(J001229.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001229.Text) Then
+        If Not Decimal.TryParse(J001229.Text, Nothing) Then
             J001229.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1640,7 +1640,7 @@ Partial Public Class J07022F画
 
         '休憩
         J001429.Text = StrConv(J001429.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001429.Text) Then
+        If Not Decimal.TryParse(J001429.Text, Nothing) Then
             J001429.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1652,7 +1652,7 @@ Partial Public Class J07022F画
 
         '合計重量
         J001529.Text = StrConv(J001529.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001529.Text) Then
+        If Not Decimal.TryParse(J001529.Text, Nothing) Then
             J001529.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1664,7 +1664,7 @@ Partial Public Class J07022F画
 
         '数量
         J001130.Text = StrConv(J001130.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001130.Text) Then
+        If Not Decimal.TryParse(J001130.Text, Nothing) Then
             J001130.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1676,7 +1676,7 @@ Partial Public Class J07022F画
 
         '時間(分)
         J001230.Text = StrConv(J001230.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001230.Text) Then
+        If Not Decimal.TryParse(J001230.Text, Nothing) Then
             J001230.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1688,7 +1688,7 @@ Partial Public Class J07022F画
 
         '休憩
         J001430.Text = StrConv(J001430.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001430.Text) Then
+        If Not Decimal.TryParse(J001430.Text, Nothing) Then
             J001430.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1700,7 +1700,7 @@ Partial Public Class J07022F画
 
         '合計重量
         J001530.Text = StrConv(J001530.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001530.Text) Then
+        If Not Decimal.TryParse(J001530.Text, Nothing) Then
             J001530.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1712,7 +1712,7 @@ Partial Public Class J07022F画
 
         '数量
         J001131.Text = StrConv(J001131.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001131.Text) Then
+        If Not Decimal.TryParse(J001131.Text, Nothing) Then
             J001131.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1724,7 +1724,7 @@ Partial Public Class J07022F画
 
         '時間(分)
         J001231.Text = StrConv(J001231.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001231.Text) Then
+        If Not Decimal.TryParse(J001231.Text, Nothing) Then
             J001231.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1736,7 +1736,7 @@ Partial Public Class J07022F画
 
         '休憩
         J001431.Text = StrConv(J001431.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001431.Text) Then
+        If Not Decimal.TryParse(J001431.Text, Nothing) Then
             J001431.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1748,7 +1748,7 @@ Partial Public Class J07022F画
 
         '合計重量
         J001531.Text = StrConv(J001531.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001531.Text) Then
+        If Not Decimal.TryParse(J001531.Text, Nothing) Then
             J001531.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1760,7 +1760,7 @@ Partial Public Class J07022F画
 
         '数量
         J001132.Text = StrConv(J001132.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001132.Text) Then
+        If Not Decimal.TryParse(J001132.Text, Nothing) Then
             J001132.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1772,7 +1772,7 @@ Partial Public Class J07022F画
 
         '時間(分)
         J001232.Text = StrConv(J001232.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001232.Text) Then
+        If Not Decimal.TryParse(J001232.Text, Nothing) Then
             J001232.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1784,7 +1784,7 @@ Partial Public Class J07022F画
 
         '休憩
         J001432.Text = StrConv(J001432.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001432.Text) Then
+        If Not Decimal.TryParse(J001432.Text, Nothing) Then
             J001432.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1796,7 +1796,7 @@ Partial Public Class J07022F画
 
         '合計重量
         J001532.Text = StrConv(J001532.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001532.Text) Then
+        If Not Decimal.TryParse(J001532.Text, Nothing) Then
             J001532.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1808,7 +1808,7 @@ Partial Public Class J07022F画
 
         '数量
         J001133.Text = StrConv(J001133.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001133.Text) Then
+        If Not Decimal.TryParse(J001133.Text, Nothing) Then
             J001133.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1820,7 +1820,7 @@ Partial Public Class J07022F画
 
         '時間(分)
         J001233.Text = StrConv(J001233.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001233.Text) Then
+        If Not Decimal.TryParse(J001233.Text, Nothing) Then
             J001233.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1832,7 +1832,7 @@ Partial Public Class J07022F画
 
         '休憩
         J001433.Text = StrConv(J001433.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001433.Text) Then
+        If Not Decimal.TryParse(J001433.Text, Nothing) Then
             J001433.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1844,7 +1844,7 @@ Partial Public Class J07022F画
 
         '合計重量
         J001533.Text = StrConv(J001533.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001533.Text) Then
+        If Not Decimal.TryParse(J001533.Text, Nothing) Then
             J001533.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1856,7 +1856,7 @@ Partial Public Class J07022F画
 
         '数量
         J001134.Text = StrConv(J001134.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001134.Text) Then
+        If Not Decimal.TryParse(J001134.Text, Nothing) Then
             J001134.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1868,7 +1868,7 @@ Partial Public Class J07022F画
 
         '時間(分)
         J001234.Text = StrConv(J001234.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001234.Text) Then
+        If Not Decimal.TryParse(J001234.Text, Nothing) Then
             J001234.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1880,7 +1880,7 @@ Partial Public Class J07022F画
 
         '休憩
         J001434.Text = StrConv(J001434.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001434.Text) Then
+        If Not Decimal.TryParse(J001434.Text, Nothing) Then
             J001434.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1892,7 +1892,7 @@ Partial Public Class J07022F画
 
         '合計重量
         J001534.Text = StrConv(J001534.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001534.Text) Then
+        If Not Decimal.TryParse(J001534.Text, Nothing) Then
             J001534.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1904,7 +1904,7 @@ Partial Public Class J07022F画
 
         '数量
         J001135.Text = StrConv(J001135.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001135.Text) Then
+        If Not Decimal.TryParse(J001135.Text, Nothing) Then
             J001135.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1916,7 +1916,7 @@ Partial Public Class J07022F画
 
         '時間(分)
         J001235.Text = StrConv(J001235.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001235.Text) Then
+        If Not Decimal.TryParse(J001235.Text, Nothing) Then
             J001235.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1928,7 +1928,7 @@ Partial Public Class J07022F画
 
         '休憩
         J001435.Text = StrConv(J001435.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001435.Text) Then
+        If Not Decimal.TryParse(J001435.Text, Nothing) Then
             J001435.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1940,7 +1940,7 @@ Partial Public Class J07022F画
 
         '合計重量
         J001535.Text = StrConv(J001535.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001535.Text) Then
+        If Not Decimal.TryParse(J001535.Text, Nothing) Then
             J001535.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1952,7 +1952,7 @@ Partial Public Class J07022F画
 
         '数量
         J001136.Text = StrConv(J001136.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001136.Text) Then
+        If Not Decimal.TryParse(J001136.Text, Nothing) Then
             J001136.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1964,7 +1964,7 @@ Partial Public Class J07022F画
 
         '時間(分)
         J001236.Text = StrConv(J001236.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001236.Text) Then
+        If Not Decimal.TryParse(J001236.Text, Nothing) Then
             J001236.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1976,7 +1976,7 @@ Partial Public Class J07022F画
 
         '休憩
         J001436.Text = StrConv(J001436.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001436.Text) Then
+        If Not Decimal.TryParse(J001436.Text, Nothing) Then
             J001436.Text = 0
             If boolFlg = False Then
                 boolFlg = True
@@ -1989,7 +1989,7 @@ Partial Public Class J07022F画
         '合計重量
         J001536.Text = StrConv(J001536.Text, VbStrConv.Narrow)
         ' Last box checked. A failure here is focused only when every earlier box passed.
-        If Not IsNumeric(J001536.Text) Then
+        If Not Decimal.TryParse(J001536.Text, Nothing) Then
             J001536.Text = 0
             If boolFlg = False Then
                 boolFlg = True

@@ -32,7 +32,7 @@ Partial Public Class J07025F画
         ' numeric, so an unfilled field counts as an error and becomes 0. Grouped text such as
         ' "1,234" is numeric, so a value already formatted by an earlier pass is accepted again
         ' and formats to the same string.
-        If Not IsNumeric(J001101.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001101.Text, Nothing) Then           '数字チェック
 
             ' The Integer 0 is written into a String property through the implicit conversion that
             ' Option Strict Off allows, and the box shows "0". Because "0" passes this test,
@@ -59,7 +59,7 @@ Partial Public Class J07025F画
         ' Checking carries on after a failure with no early exit, so every bad field is reset to 0
         ' in this one pass, not just the first.
         J001201.Text = StrConv(J001201.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001201.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001201.Text, Nothing) Then           '数字チェック
 
             J001201.Text = 0
             If ErrFlag = False Then
@@ -71,7 +71,7 @@ Partial Public Class J07025F画
         End If
 
         J001401.Text = StrConv(J001401.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001401.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001401.Text, Nothing) Then           '数字チェック
 
             J001401.Text = 0
             If ErrFlag = False Then
@@ -83,7 +83,7 @@ Partial Public Class J07025F画
         End If
 
         J001501.Text = StrConv(J001501.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001501.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001501.Text, Nothing) Then           '数字チェック
 
             J001501.Text = 0
             If ErrFlag = False Then
@@ -95,7 +95,7 @@ Partial Public Class J07025F画
         End If
 
         J001601.Text = StrConv(J001601.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001601.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001601.Text, Nothing) Then           '数字チェック
 
             J001601.Text = 0
             If ErrFlag = False Then
@@ -110,7 +110,7 @@ Partial Public Class J07025F画
         ' from 02 up to 36, and within each number in the order J0011, J0012, J0014, J0015, J0016.
         ' That sequence sets the focus priority when several fields fail.
         J001102.Text = StrConv(J001102.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001102.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001102.Text, Nothing) Then           '数字チェック
 
             J001102.Text = 0
             If ErrFlag = False Then
@@ -122,7 +122,7 @@ Partial Public Class J07025F画
         End If
 
         J001202.Text = StrConv(J001202.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001202.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001202.Text, Nothing) Then           '数字チェック
 
             J001202.Text = 0
             If ErrFlag = False Then
@@ -134,7 +134,7 @@ Partial Public Class J07025F画
         End If
 
         J001402.Text = StrConv(J001402.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001402.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001402.Text, Nothing) Then           '数字チェック
 
             J001402.Text = 0
             If ErrFlag = False Then
@@ -146,7 +146,7 @@ Partial Public Class J07025F画
         End If
 
         J001502.Text = StrConv(J001502.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001502.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001502.Text, Nothing) Then           '数字チェック
 
             J001502.Text = 0
             If ErrFlag = False Then
@@ -158,7 +158,7 @@ Partial Public Class J07025F画
         End If
 
         J001602.Text = StrConv(J001602.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001602.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001602.Text, Nothing) Then           '数字チェック
 
             J001602.Text = 0
             If ErrFlag = False Then
@@ -170,7 +170,7 @@ Partial Public Class J07025F画
         End If
 
         J001103.Text = StrConv(J001103.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001103.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001103.Text, Nothing) Then           '数字チェック
 
             J001103.Text = 0
             If ErrFlag = False Then
@@ -182,7 +182,7 @@ Partial Public Class J07025F画
         End If
 
         J001203.Text = StrConv(J001203.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001203.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001203.Text, Nothing) Then           '数字チェック
 
             J001203.Text = 0
             If ErrFlag = False Then
@@ -194,7 +194,7 @@ Partial Public Class J07025F画
         End If
 
         J001403.Text = StrConv(J001403.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001403.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001403.Text, Nothing) Then           '数字チェック
 
             J001403.Text = 0
             If ErrFlag = False Then
@@ -206,7 +206,7 @@ Partial Public Class J07025F画
         End If
 
         J001503.Text = StrConv(J001503.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001503.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001503.Text, Nothing) Then           '数字チェック
 
             J001503.Text = 0
             If ErrFlag = False Then
@@ -218,7 +218,7 @@ Partial Public Class J07025F画
         End If
 
         J001603.Text = StrConv(J001603.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001603.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001603.Text, Nothing) Then           '数字チェック
 
             J001603.Text = 0
             If ErrFlag = False Then
@@ -230,7 +230,7 @@ Partial Public Class J07025F画
         End If
 
         J001104.Text = StrConv(J001104.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001104.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001104.Text, Nothing) Then           '数字チェック
 
             J001104.Text = 0
             If ErrFlag = False Then
@@ -242,7 +242,7 @@ Partial Public Class J07025F画
         End If
 
         J001204.Text = StrConv(J001204.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001204.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001204.Text, Nothing) Then           '数字チェック
 
             J001204.Text = 0
             If ErrFlag = False Then
@@ -254,7 +254,7 @@ Partial Public Class J07025F画
         End If
 
         J001404.Text = StrConv(J001404.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001404.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001404.Text, Nothing) Then           '数字チェック
 
             J001404.Text = 0
             If ErrFlag = False Then
@@ -266,7 +266,7 @@ Partial Public Class J07025F画
         End If
 
         J001504.Text = StrConv(J001504.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001504.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001504.Text, Nothing) Then           '数字チェック
 
             J001504.Text = 0
             If ErrFlag = False Then
@@ -278,7 +278,7 @@ Partial Public Class J07025F画
         End If
 
         J001604.Text = StrConv(J001604.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001604.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001604.Text, Nothing) Then           '数字チェック
 
             J001604.Text = 0
             If ErrFlag = False Then
@@ -290,7 +290,7 @@ Partial Public Class J07025F画
         End If
 
         J001105.Text = StrConv(J001105.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001105.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001105.Text, Nothing) Then           '数字チェック
 
             J001105.Text = 0
             If ErrFlag = False Then
@@ -302,7 +302,7 @@ Partial Public Class J07025F画
         End If
 
         J001205.Text = StrConv(J001205.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001205.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001205.Text, Nothing) Then           '数字チェック
 
             J001205.Text = 0
             If ErrFlag = False Then
@@ -314,7 +314,7 @@ Partial Public Class J07025F画
         End If
 
         J001405.Text = StrConv(J001405.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001405.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001405.Text, Nothing) Then           '数字チェック
 
             J001405.Text = 0
             If ErrFlag = False Then
@@ -326,7 +326,7 @@ Partial Public Class J07025F画
         End If
 
         J001505.Text = StrConv(J001505.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001505.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001505.Text, Nothing) Then           '数字チェック
 
             J001505.Text = 0
             If ErrFlag = False Then
@@ -338,7 +338,7 @@ Partial Public Class J07025F画
         End If
 
         J001605.Text = StrConv(J001605.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001605.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001605.Text, Nothing) Then           '数字チェック
 
             J001605.Text = 0
             If ErrFlag = False Then
@@ -350,7 +350,7 @@ Partial Public Class J07025F画
         End If
 
         J001106.Text = StrConv(J001106.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001106.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001106.Text, Nothing) Then           '数字チェック
 
             J001106.Text = 0
             If ErrFlag = False Then
@@ -362,7 +362,7 @@ Partial Public Class J07025F画
         End If
 
         J001206.Text = StrConv(J001206.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001206.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001206.Text, Nothing) Then           '数字チェック
 
             J001206.Text = 0
             If ErrFlag = False Then
@@ -374,7 +374,7 @@ Partial Public Class J07025F画
         End If
 
         J001406.Text = StrConv(J001406.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001406.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001406.Text, Nothing) Then           '数字チェック
 
             J001406.Text = 0
             If ErrFlag = False Then
@@ -386,7 +386,7 @@ Partial Public Class J07025F画
         End If
 
         J001506.Text = StrConv(J001506.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001506.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001506.Text, Nothing) Then           '数字チェック
 
             J001506.Text = 0
             If ErrFlag = False Then
@@ -398,7 +398,7 @@ Partial Public Class J07025F画
         End If
 
         J001606.Text = StrConv(J001606.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001606.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001606.Text, Nothing) Then           '数字チェック
 
             J001606.Text = 0
             If ErrFlag = False Then
@@ -410,7 +410,7 @@ Partial Public Class J07025F画
         End If
 
         J001107.Text = StrConv(J001107.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001107.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001107.Text, Nothing) Then           '数字チェック
 
             J001107.Text = 0
             If ErrFlag = False Then
@@ -422,7 +422,7 @@ Partial Public Class J07025F画
         End If
 
         J001207.Text = StrConv(J001207.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001207.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001207.Text, Nothing) Then           '数字チェック
 
             J001207.Text = 0
             If ErrFlag = False Then
@@ -434,7 +434,7 @@ Partial Public Class J07025F画
         End If
 
         J001407.Text = StrConv(J001407.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001407.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001407.Text, Nothing) Then           '数字チェック
 
             J001407.Text = 0
             If ErrFlag = False Then
@@ -446,7 +446,7 @@ Partial Public Class J07025F画
         End If
 
         J001507.Text = StrConv(J001507.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001507.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001507.Text, Nothing) Then           '数字チェック
 
             J001507.Text = 0
             If ErrFlag = False Then
@@ -458,7 +458,7 @@ Partial Public Class J07025F画
         End If
 
         J001607.Text = StrConv(J001607.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001607.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001607.Text, Nothing) Then           '数字チェック
 
             J001607.Text = 0
             If ErrFlag = False Then
@@ -470,7 +470,7 @@ Partial Public Class J07025F画
         End If
 
         J001108.Text = StrConv(J001108.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001108.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001108.Text, Nothing) Then           '数字チェック
 
             J001108.Text = 0
             If ErrFlag = False Then
@@ -482,7 +482,7 @@ Partial Public Class J07025F画
         End If
 
         J001208.Text = StrConv(J001208.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001208.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001208.Text, Nothing) Then           '数字チェック
 
             J001208.Text = 0
             If ErrFlag = False Then
@@ -494,7 +494,7 @@ Partial Public Class J07025F画
         End If
 
         J001408.Text = StrConv(J001408.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001408.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001408.Text, Nothing) Then           '数字チェック
 
             J001408.Text = 0
             If ErrFlag = False Then
@@ -506,7 +506,7 @@ Partial Public Class J07025F画
         End If
 
         J001508.Text = StrConv(J001508.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001508.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001508.Text, Nothing) Then           '数字チェック
 
             J001508.Text = 0
             If ErrFlag = False Then
@@ -518,7 +518,7 @@ Partial Public Class J07025F画
         End If
 
         J001608.Text = StrConv(J001608.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001608.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001608.Text, Nothing) Then           '数字チェック
 
             J001608.Text = 0
             If ErrFlag = False Then
@@ -530,7 +530,7 @@ Partial Public Class J07025F画
         End If
 
         J001109.Text = StrConv(J001109.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001109.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001109.Text, Nothing) Then           '数字チェック
 
             J001109.Text = 0
             If ErrFlag = False Then
@@ -542,7 +542,7 @@ Partial Public Class J07025F画
         End If
 
         J001209.Text = StrConv(J001209.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001209.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001209.Text, Nothing) Then           '数字チェック
 
             J001209.Text = 0
             If ErrFlag = False Then
@@ -554,7 +554,7 @@ Partial Public Class J07025F画
         End If
 
         J001409.Text = StrConv(J001409.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001409.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001409.Text, Nothing) Then           '数字チェック
 
             J001409.Text = 0
             If ErrFlag = False Then
@@ -566,7 +566,7 @@ Partial Public Class J07025F画
         End If
 
         J001509.Text = StrConv(J001509.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001509.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001509.Text, Nothing) Then           '数字チェック
 
             J001509.Text = 0
             If ErrFlag = False Then
@@ -578,7 +578,7 @@ Partial Public Class J07025F画
         End If
 
         J001609.Text = StrConv(J001609.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001609.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001609.Text, Nothing) Then           '数字チェック
 
             J001609.Text = 0
             If ErrFlag = False Then
@@ -590,7 +590,7 @@ Partial Public Class J07025F画
         End If
 
         J001110.Text = StrConv(J001110.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001110.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001110.Text, Nothing) Then           '数字チェック
 
             J001110.Text = 0
             If ErrFlag = False Then
@@ -602,7 +602,7 @@ Partial Public Class J07025F画
         End If
 
         J001210.Text = StrConv(J001210.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001210.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001210.Text, Nothing) Then           '数字チェック
 
             J001210.Text = 0
             If ErrFlag = False Then
@@ -614,7 +614,7 @@ Partial Public Class J07025F画
         End If
 
         J001410.Text = StrConv(J001410.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001410.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001410.Text, Nothing) Then           '数字チェック
 
             J001410.Text = 0
             If ErrFlag = False Then
@@ -626,7 +626,7 @@ Partial Public Class J07025F画
         End If
 
         J001510.Text = StrConv(J001510.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001510.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001510.Text, Nothing) Then           '数字チェック
 
             J001510.Text = 0
             If ErrFlag = False Then
@@ -638,7 +638,7 @@ Partial Public Class J07025F画
         End If
 
         J001610.Text = StrConv(J001610.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001610.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001610.Text, Nothing) Then           '数字チェック
 
             J001610.Text = 0
             If ErrFlag = False Then
@@ -650,7 +650,7 @@ Partial Public Class J07025F画
         End If
 
         J001111.Text = StrConv(J001111.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001111.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001111.Text, Nothing) Then           '数字チェック
 
             J001111.Text = 0
             If ErrFlag = False Then
@@ -662,7 +662,7 @@ Partial Public Class J07025F画
         End If
 
         J001211.Text = StrConv(J001211.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001211.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001211.Text, Nothing) Then           '数字チェック
 
             J001211.Text = 0
             If ErrFlag = False Then
@@ -674,7 +674,7 @@ Partial Public Class J07025F画
         End If
 
         J001411.Text = StrConv(J001411.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001411.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001411.Text, Nothing) Then           '数字チェック
 
             J001411.Text = 0
             If ErrFlag = False Then
@@ -686,7 +686,7 @@ Partial Public Class J07025F画
         End If
 
         J001511.Text = StrConv(J001511.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001511.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001511.Text, Nothing) Then           '数字チェック
 
             J001511.Text = 0
             If ErrFlag = False Then
@@ -698,7 +698,7 @@ Partial Public Class J07025F画
         End If
 
         J001611.Text = StrConv(J001611.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001611.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001611.Text, Nothing) Then           '数字チェック
 
             J001611.Text = 0
             If ErrFlag = False Then
@@ -710,7 +710,7 @@ Partial Public Class J07025F画
         End If
 
         J001112.Text = StrConv(J001112.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001112.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001112.Text, Nothing) Then           '数字チェック
 
             J001112.Text = 0
             If ErrFlag = False Then
@@ -722,7 +722,7 @@ Partial Public Class J07025F画
         End If
 
         J001212.Text = StrConv(J001212.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001212.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001212.Text, Nothing) Then           '数字チェック
 
             J001212.Text = 0
             If ErrFlag = False Then
@@ -734,7 +734,7 @@ Partial Public Class J07025F画
         End If
 
         J001412.Text = StrConv(J001412.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001412.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001412.Text, Nothing) Then           '数字チェック
 
             J001412.Text = 0
             If ErrFlag = False Then
@@ -746,7 +746,7 @@ Partial Public Class J07025F画
         End If
 
         J001512.Text = StrConv(J001512.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001512.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001512.Text, Nothing) Then           '数字チェック
 
             J001512.Text = 0
             If ErrFlag = False Then
@@ -758,7 +758,7 @@ Partial Public Class J07025F画
         End If
 
         J001612.Text = StrConv(J001612.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001612.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001612.Text, Nothing) Then           '数字チェック
 
             J001612.Text = 0
             If ErrFlag = False Then
@@ -770,7 +770,7 @@ Partial Public Class J07025F画
         End If
 
         J001113.Text = StrConv(J001113.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001113.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001113.Text, Nothing) Then           '数字チェック
 
             J001113.Text = 0
             If ErrFlag = False Then
@@ -782,7 +782,7 @@ Partial Public Class J07025F画
         End If
 
         J001213.Text = StrConv(J001213.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001213.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001213.Text, Nothing) Then           '数字チェック
 
             J001213.Text = 0
             If ErrFlag = False Then
@@ -794,7 +794,7 @@ Partial Public Class J07025F画
         End If
 
         J001413.Text = StrConv(J001413.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001413.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001413.Text, Nothing) Then           '数字チェック
 
             J001413.Text = 0
             If ErrFlag = False Then
@@ -806,7 +806,7 @@ Partial Public Class J07025F画
         End If
 
         J001513.Text = StrConv(J001513.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001513.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001513.Text, Nothing) Then           '数字チェック
 
             J001513.Text = 0
             If ErrFlag = False Then
@@ -818,7 +818,7 @@ Partial Public Class J07025F画
         End If
 
         J001613.Text = StrConv(J001613.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001613.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001613.Text, Nothing) Then           '数字チェック
 
             J001613.Text = 0
             If ErrFlag = False Then
@@ -830,7 +830,7 @@ Partial Public Class J07025F画
         End If
 
         J001114.Text = StrConv(J001114.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001114.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001114.Text, Nothing) Then           '数字チェック
 
             J001114.Text = 0
             If ErrFlag = False Then
@@ -842,7 +842,7 @@ Partial Public Class J07025F画
         End If
 
         J001214.Text = StrConv(J001214.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001214.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001214.Text, Nothing) Then           '数字チェック
 
             J001214.Text = 0
             If ErrFlag = False Then
@@ -854,7 +854,7 @@ Partial Public Class J07025F画
         End If
 
         J001414.Text = StrConv(J001414.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001414.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001414.Text, Nothing) Then           '数字チェック
 
             J001414.Text = 0
             If ErrFlag = False Then
@@ -866,7 +866,7 @@ Partial Public Class J07025F画
         End If
 
         J001514.Text = StrConv(J001514.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001514.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001514.Text, Nothing) Then           '数字チェック
 
             J001514.Text = 0
             If ErrFlag = False Then
@@ -878,7 +878,7 @@ Partial Public Class J07025F画
         End If
 
         J001614.Text = StrConv(J001614.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001614.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001614.Text, Nothing) Then           '数字チェック
 
             J001614.Text = 0
             If ErrFlag = False Then
@@ -890,7 +890,7 @@ Partial Public Class J07025F画
         End If
 
         J001115.Text = StrConv(J001115.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001115.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001115.Text, Nothing) Then           '数字チェック
 
             J001115.Text = 0
             If ErrFlag = False Then
@@ -902,7 +902,7 @@ Partial Public Class J07025F画
         End If
 
         J001215.Text = StrConv(J001215.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001215.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001215.Text, Nothing) Then           '数字チェック
 
             J001215.Text = 0
             If ErrFlag = False Then
@@ -914,7 +914,7 @@ Partial Public Class J07025F画
         End If
 
         J001415.Text = StrConv(J001415.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001415.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001415.Text, Nothing) Then           '数字チェック
 
             J001415.Text = 0
             If ErrFlag = False Then
@@ -926,7 +926,7 @@ Partial Public Class J07025F画
         End If
 
         J001515.Text = StrConv(J001515.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001515.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001515.Text, Nothing) Then           '数字チェック
 
             J001515.Text = 0
             If ErrFlag = False Then
@@ -938,7 +938,7 @@ Partial Public Class J07025F画
         End If
 
         J001615.Text = StrConv(J001615.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001615.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001615.Text, Nothing) Then           '数字チェック
 
             J001615.Text = 0
             If ErrFlag = False Then
@@ -950,7 +950,7 @@ Partial Public Class J07025F画
         End If
 
         J001116.Text = StrConv(J001116.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001116.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001116.Text, Nothing) Then           '数字チェック
 
             J001116.Text = 0
             If ErrFlag = False Then
@@ -962,7 +962,7 @@ Partial Public Class J07025F画
         End If
 
         J001216.Text = StrConv(J001216.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001216.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001216.Text, Nothing) Then           '数字チェック
 
             J001216.Text = 0
             If ErrFlag = False Then
@@ -974,7 +974,7 @@ Partial Public Class J07025F画
         End If
 
         J001416.Text = StrConv(J001416.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001416.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001416.Text, Nothing) Then           '数字チェック
 
             J001416.Text = 0
             If ErrFlag = False Then
@@ -986,7 +986,7 @@ Partial Public Class J07025F画
         End If
 
         J001516.Text = StrConv(J001516.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001516.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001516.Text, Nothing) Then           '数字チェック
 
             J001516.Text = 0
             If ErrFlag = False Then
@@ -998,7 +998,7 @@ Partial Public Class J07025F画
         End If
 
         J001616.Text = StrConv(J001616.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001616.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001616.Text, Nothing) Then           '数字チェック
 
             J001616.Text = 0
             If ErrFlag = False Then
@@ -1010,7 +1010,7 @@ Partial Public Class J07025F画
         End If
 
         J001117.Text = StrConv(J001117.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001117.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001117.Text, Nothing) Then           '数字チェック
 
             J001117.Text = 0
             If ErrFlag = False Then
@@ -1022,7 +1022,7 @@ Partial Public Class J07025F画
         End If
 
         J001217.Text = StrConv(J001217.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001217.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001217.Text, Nothing) Then           '数字チェック
 
             J001217.Text = 0
             If ErrFlag = False Then
@@ -1034,7 +1034,7 @@ Partial Public Class J07025F画
         End If
 
         J001417.Text = StrConv(J001417.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001417.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001417.Text, Nothing) Then           '数字チェック
 
             J001417.Text = 0
             If ErrFlag = False Then
@@ -1046,7 +1046,7 @@ Partial Public Class J07025F画
         End If
 
         J001517.Text = StrConv(J001517.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001517.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001517.Text, Nothing) Then           '数字チェック
 
             J001517.Text = 0
             If ErrFlag = False Then
@@ -1058,7 +1058,7 @@ Partial Public Class J07025F画
         End If
 
         J001617.Text = StrConv(J001617.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001617.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001617.Text, Nothing) Then           '数字チェック
 
             J001617.Text = 0
             If ErrFlag = False Then
@@ -1070,7 +1070,7 @@ Partial Public Class J07025F画
         End If
 
         J001118.Text = StrConv(J001118.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001118.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001118.Text, Nothing) Then           '数字チェック
 
             J001118.Text = 0
             If ErrFlag = False Then
@@ -1082,7 +1082,7 @@ Partial Public Class J07025F画
         End If
 
         J001218.Text = StrConv(J001218.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001218.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001218.Text, Nothing) Then           '数字チェック
 
             J001218.Text = 0
             If ErrFlag = False Then
@@ -1094,7 +1094,7 @@ Partial Public Class J07025F画
         End If
 
         J001418.Text = StrConv(J001418.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001418.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001418.Text, Nothing) Then           '数字チェック
 
             J001418.Text = 0
             If ErrFlag = False Then
@@ -1106,7 +1106,7 @@ Partial Public Class J07025F画
         End If
 
         J001518.Text = StrConv(J001518.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001518.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001518.Text, Nothing) Then           '数字チェック
 
             J001518.Text = 0
             If ErrFlag = False Then
@@ -1118,7 +1118,7 @@ Partial Public Class J07025F画
         End If
 
         J001618.Text = StrConv(J001618.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001618.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001618.Text, Nothing) Then           '数字チェック
 
             J001618.Text = 0
             If ErrFlag = False Then
@@ -1130,7 +1130,7 @@ Partial Public Class J07025F画
         End If
 
         J001119.Text = StrConv(J001119.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001119.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001119.Text, Nothing) Then           '数字チェック
 
             J001119.Text = 0
             If ErrFlag = False Then
@@ -1142,7 +1142,7 @@ Partial Public Class J07025F画
         End If
 
         J001219.Text = StrConv(J001219.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001219.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001219.Text, Nothing) Then           '数字チェック
 
             J001219.Text = 0
             If ErrFlag = False Then
@@ -1154,7 +1154,7 @@ Partial Public Class J07025F画
         End If
 
         J001419.Text = StrConv(J001419.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001419.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001419.Text, Nothing) Then           '数字チェック
 
             J001419.Text = 0
             If ErrFlag = False Then
@@ -1166,7 +1166,7 @@ Partial Public Class J07025F画
         End If
 
         J001519.Text = StrConv(J001519.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001519.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001519.Text, Nothing) Then           '数字チェック
 
             J001519.Text = 0
             If ErrFlag = False Then
@@ -1179,7 +1179,7 @@ Partial Public Class J07025F画
 
         ' From number 20 on, each group has four fields and no J0016 member.
         J001120.Text = StrConv(J001120.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001120.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001120.Text, Nothing) Then           '数字チェック
 
             J001120.Text = 0
             If ErrFlag = False Then
@@ -1191,7 +1191,7 @@ Partial Public Class J07025F画
         End If
 
         J001220.Text = StrConv(J001220.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001220.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001220.Text, Nothing) Then           '数字チェック
 
             J001220.Text = 0
             If ErrFlag = False Then
@@ -1203,7 +1203,7 @@ Partial Public Class J07025F画
         End If
 
         J001420.Text = StrConv(J001420.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001420.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001420.Text, Nothing) Then           '数字チェック
 
             J001420.Text = 0
             If ErrFlag = False Then
@@ -1215,7 +1215,7 @@ Partial Public Class J07025F画
         End If
 
         J001520.Text = StrConv(J001520.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001520.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001520.Text, Nothing) Then           '数字チェック
 
             J001520.Text = 0
             If ErrFlag = False Then
@@ -1227,7 +1227,7 @@ Partial Public Class J07025F画
         End If
 
         J001121.Text = StrConv(J001121.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001121.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001121.Text, Nothing) Then           '数字チェック
 
             J001121.Text = 0
             If ErrFlag = False Then
@@ -1239,7 +1239,7 @@ Partial Public Class J07025F画
         End If
 
         J001221.Text = StrConv(J001221.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001221.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001221.Text, Nothing) Then           '数字チェック
 
             J001221.Text = 0
             If ErrFlag = False Then
@@ -1251,7 +1251,7 @@ Partial Public Class J07025F画
         End If
 
         J001421.Text = StrConv(J001421.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001421.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001421.Text, Nothing) Then           '数字チェック
 
             J001421.Text = 0
             If ErrFlag = False Then
@@ -1263,7 +1263,7 @@ Partial Public Class J07025F画
         End If
 
         J001521.Text = StrConv(J001521.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001521.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001521.Text, Nothing) Then           '数字チェック
 
             J001521.Text = 0
             If ErrFlag = False Then
@@ -1275,7 +1275,7 @@ Partial Public Class J07025F画
         End If
 
         J001122.Text = StrConv(J001122.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001122.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001122.Text, Nothing) Then           '数字チェック
 
             J001122.Text = 0
             If ErrFlag = False Then
@@ -1287,7 +1287,7 @@ Partial Public Class J07025F画
         End If
 
         J001222.Text = StrConv(J001222.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001222.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001222.Text, Nothing) Then           '数字チェック
 
             J001222.Text = 0
             If ErrFlag = False Then
@@ -1299,7 +1299,7 @@ Partial Public Class J07025F画
         End If
 
         J001422.Text = StrConv(J001422.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001422.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001422.Text, Nothing) Then           '数字チェック
 
             J001422.Text = 0
             If ErrFlag = False Then
@@ -1311,7 +1311,7 @@ Partial Public Class J07025F画
         End If
 
         J001522.Text = StrConv(J001522.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001522.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001522.Text, Nothing) Then           '数字チェック
 
             J001522.Text = 0
             If ErrFlag = False Then
@@ -1323,7 +1323,7 @@ Partial Public Class J07025F画
         End If
 
         J001123.Text = StrConv(J001123.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001123.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001123.Text, Nothing) Then           '数字チェック
 
             J001123.Text = 0
             If ErrFlag = False Then
@@ -1335,7 +1335,7 @@ Partial Public Class J07025F画
         End If
 
         J001223.Text = StrConv(J001223.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001223.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001223.Text, Nothing) Then           '数字チェック
 
             J001223.Text = 0
             If ErrFlag = False Then
@@ -1347,7 +1347,7 @@ Partial Public Class J07025F画
         End If
 
         J001423.Text = StrConv(J001423.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001423.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001423.Text, Nothing) Then           '数字チェック
 
             J001423.Text = 0
             If ErrFlag = False Then
@@ -1359,7 +1359,7 @@ Partial Public Class J07025F画
         End If
 
         J001523.Text = StrConv(J001523.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001523.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001523.Text, Nothing) Then           '数字チェック
 
             J001523.Text = 0
             If ErrFlag = False Then
@@ -1371,7 +1371,7 @@ Partial Public Class J07025F画
         End If
 
         J001124.Text = StrConv(J001124.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001124.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001124.Text, Nothing) Then           '数字チェック
 
             J001124.Text = 0
             If ErrFlag = False Then
@@ -1383,7 +1383,7 @@ Partial Public Class J07025F画
         End If
 
         J001224.Text = StrConv(J001224.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001224.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001224.Text, Nothing) Then           '数字チェック
 
             J001224.Text = 0
             If ErrFlag = False Then
@@ -1395,7 +1395,7 @@ Partial Public Class J07025F画
         End If
 
         J001424.Text = StrConv(J001424.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001424.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001424.Text, Nothing) Then           '数字チェック
 
             J001424.Text = 0
             If ErrFlag = False Then
@@ -1407,7 +1407,7 @@ Partial Public Class J07025F画
         End If
 
         J001524.Text = StrConv(J001524.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001524.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001524.Text, Nothing) Then           '数字チェック
 
             J001524.Text = 0
             If ErrFlag = False Then
@@ -1419,7 +1419,7 @@ Partial Public Class J07025F画
         End If
 
         J001125.Text = StrConv(J001125.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001125.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001125.Text, Nothing) Then           '数字チェック
 
             J001125.Text = 0
             If ErrFlag = False Then
@@ -1431,7 +1431,7 @@ Partial Public Class J07025F画
         End If
 
         J001225.Text = StrConv(J001225.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001225.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001225.Text, Nothing) Then           '数字チェック
 
             J001225.Text = 0
             If ErrFlag = False Then
@@ -1443,7 +1443,7 @@ Partial Public Class J07025F画
         End If
 
         J001425.Text = StrConv(J001425.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001425.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001425.Text, Nothing) Then           '数字チェック
 
             J001425.Text = 0
             If ErrFlag = False Then
@@ -1455,7 +1455,7 @@ Partial Public Class J07025F画
         End If
 
         J001525.Text = StrConv(J001525.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001525.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001525.Text, Nothing) Then           '数字チェック
 
             J001525.Text = 0
             If ErrFlag = False Then
@@ -1467,7 +1467,7 @@ Partial Public Class J07025F画
         End If
 
         J001126.Text = StrConv(J001126.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001126.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001126.Text, Nothing) Then           '数字チェック
 
             J001126.Text = 0
             If ErrFlag = False Then
@@ -1479,7 +1479,7 @@ Partial Public Class J07025F画
         End If
 
         J001226.Text = StrConv(J001226.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001226.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001226.Text, Nothing) Then           '数字チェック
 
             J001226.Text = 0
             If ErrFlag = False Then
@@ -1491,7 +1491,7 @@ Partial Public Class J07025F画
         End If
 
         J001426.Text = StrConv(J001426.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001426.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001426.Text, Nothing) Then           '数字チェック
 
             J001426.Text = 0
             If ErrFlag = False Then
@@ -1503,7 +1503,7 @@ Partial Public Class J07025F画
         End If
 
         J001526.Text = StrConv(J001526.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001526.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001526.Text, Nothing) Then           '数字チェック
 
             J001526.Text = 0
             If ErrFlag = False Then
@@ -1515,7 +1515,7 @@ Partial Public Class J07025F画
         End If
 
         J001127.Text = StrConv(J001127.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001127.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001127.Text, Nothing) Then           '数字チェック
 
             J001127.Text = 0
             If ErrFlag = False Then
@@ -1527,7 +1527,7 @@ Partial Public Class J07025F画
         End If
 
         J001227.Text = StrConv(J001227.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001227.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001227.Text, Nothing) Then           '数字チェック
 
             J001227.Text = 0
             If ErrFlag = False Then
@@ -1539,7 +1539,7 @@ Partial Public Class J07025F画
         End If
 
         J001427.Text = StrConv(J001427.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001427.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001427.Text, Nothing) Then           '数字チェック
 
             J001427.Text = 0
             If ErrFlag = False Then
@@ -1551,7 +1551,7 @@ Partial Public Class J07025F画
         End If
 
         J001527.Text = StrConv(J001527.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001527.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001527.Text, Nothing) Then           '数字チェック
 
             J001527.Text = 0
             If ErrFlag = False Then
@@ -1563,7 +1563,7 @@ Partial Public Class J07025F画
         End If
 
         J001128.Text = StrConv(J001128.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001128.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001128.Text, Nothing) Then           '数字チェック
 
             J001128.Text = 0
             If ErrFlag = False Then
@@ -1575,7 +1575,7 @@ Partial Public Class J07025F画
         End If
 
         J001228.Text = StrConv(J001228.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001228.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001228.Text, Nothing) Then           '数字チェック
 
             J001228.Text = 0
             If ErrFlag = False Then
@@ -1587,7 +1587,7 @@ Partial Public Class J07025F画
         End If
 
         J001428.Text = StrConv(J001428.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001428.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001428.Text, Nothing) Then           '数字チェック
 
             J001428.Text = 0
             If ErrFlag = False Then
@@ -1599,7 +1599,7 @@ Partial Public Class J07025F画
         End If
 
         J001528.Text = StrConv(J001528.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001528.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001528.Text, Nothing) Then           '数字チェック
 
             J001528.Text = 0
             If ErrFlag = False Then
@@ -1611,7 +1611,7 @@ Partial Public Class J07025F画
         End If
 
         J001129.Text = StrConv(J001129.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001129.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001129.Text, Nothing) Then           '数字チェック
 
             J001129.Text = 0
             If ErrFlag = False Then
@@ -1623,7 +1623,7 @@ Partial Public Class J07025F画
         End If
 
         J001229.Text = StrConv(J001229.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001229.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001229.Text, Nothing) Then           '数字チェック
 
             J001229.Text = 0
             If ErrFlag = False Then
@@ -1635,7 +1635,7 @@ Partial Public Class J07025F画
         End If
 
         J001429.Text = StrConv(J001429.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001429.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001429.Text, Nothing) Then           '数字チェック
 
             J001429.Text = 0
             If ErrFlag = False Then
@@ -1647,7 +1647,7 @@ Partial Public Class J07025F画
         End If
 
         J001529.Text = StrConv(J001529.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001529.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001529.Text, Nothing) Then           '数字チェック
 
             J001529.Text = 0
             If ErrFlag = False Then
@@ -1659,7 +1659,7 @@ Partial Public Class J07025F画
         End If
 
         J001130.Text = StrConv(J001130.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001130.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001130.Text, Nothing) Then           '数字チェック
 
             J001130.Text = 0
             If ErrFlag = False Then
@@ -1671,7 +1671,7 @@ Partial Public Class J07025F画
         End If
 
         J001230.Text = StrConv(J001230.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001230.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001230.Text, Nothing) Then           '数字チェック
 
             J001230.Text = 0
             If ErrFlag = False Then
@@ -1683,7 +1683,7 @@ Partial Public Class J07025F画
         End If
 
         J001430.Text = StrConv(J001430.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001430.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001430.Text, Nothing) Then           '数字チェック
 
             J001430.Text = 0
             If ErrFlag = False Then
@@ -1695,7 +1695,7 @@ Partial Public Class J07025F画
         End If
 
         J001530.Text = StrConv(J001530.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001530.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001530.Text, Nothing) Then           '数字チェック
 
             J001530.Text = 0
             If ErrFlag = False Then
@@ -1707,7 +1707,7 @@ Partial Public Class J07025F画
         End If
 
         J001131.Text = StrConv(J001131.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001131.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001131.Text, Nothing) Then           '数字チェック
 
             J001131.Text = 0
             If ErrFlag = False Then
@@ -1719,7 +1719,7 @@ Partial Public Class J07025F画
         End If
 
         J001231.Text = StrConv(J001231.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001231.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001231.Text, Nothing) Then           '数字チェック
 
             J001231.Text = 0
             If ErrFlag = False Then
@@ -1731,7 +1731,7 @@ Partial Public Class J07025F画
         End If
 
         J001431.Text = StrConv(J001431.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001431.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001431.Text, Nothing) Then           '数字チェック
 
             J001431.Text = 0
             If ErrFlag = False Then
@@ -1743,7 +1743,7 @@ Partial Public Class J07025F画
         End If
 
         J001531.Text = StrConv(J001531.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001531.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001531.Text, Nothing) Then           '数字チェック
 
             J001531.Text = 0
             If ErrFlag = False Then
@@ -1755,7 +1755,7 @@ Partial Public Class J07025F画
         End If
 
         J001132.Text = StrConv(J001132.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001132.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001132.Text, Nothing) Then           '数字チェック
 
             J001132.Text = 0
             If ErrFlag = False Then
@@ -1767,7 +1767,7 @@ Partial Public Class J07025F画
         End If
 
         J001232.Text = StrConv(J001232.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001232.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001232.Text, Nothing) Then           '数字チェック
 
             J001232.Text = 0
             If ErrFlag = False Then
@@ -1779,7 +1779,7 @@ Partial Public Class J07025F画
         End If
 
         J001432.Text = StrConv(J001432.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001432.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001432.Text, Nothing) Then           '数字チェック
 
             J001432.Text = 0
             If ErrFlag = False Then
@@ -1791,7 +1791,7 @@ Partial Public Class J07025F画
         End If
 
         J001532.Text = StrConv(J001532.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001532.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001532.Text, Nothing) Then           '数字チェック
 
             J001532.Text = 0
             If ErrFlag = False Then
@@ -1803,7 +1803,7 @@ Partial Public Class J07025F画
         End If
 
         J001133.Text = StrConv(J001133.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001133.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001133.Text, Nothing) Then           '数字チェック
 
             J001133.Text = 0
             If ErrFlag = False Then
@@ -1815,7 +1815,7 @@ Partial Public Class J07025F画
         End If
 
         J001233.Text = StrConv(J001233.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001233.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001233.Text, Nothing) Then           '数字チェック
 
             J001233.Text = 0
             If ErrFlag = False Then
@@ -1827,7 +1827,7 @@ Partial Public Class J07025F画
         End If
 
         J001433.Text = StrConv(J001433.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001433.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001433.Text, Nothing) Then           '数字チェック
 
             J001433.Text = 0
             If ErrFlag = False Then
@@ -1839,7 +1839,7 @@ Partial Public Class J07025F画
         End If
 
         J001533.Text = StrConv(J001533.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001533.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001533.Text, Nothing) Then           '数字チェック
 
             J001533.Text = 0
             If ErrFlag = False Then
@@ -1851,7 +1851,7 @@ Partial Public Class J07025F画
         End If
 
         J001134.Text = StrConv(J001134.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001134.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001134.Text, Nothing) Then           '数字チェック
 
             J001134.Text = 0
             If ErrFlag = False Then
@@ -1863,7 +1863,7 @@ Partial Public Class J07025F画
         End If
 
         J001234.Text = StrConv(J001234.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001234.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001234.Text, Nothing) Then           '数字チェック
 
             J001234.Text = 0
             If ErrFlag = False Then
@@ -1875,7 +1875,7 @@ Partial Public Class J07025F画
         End If
 
         J001434.Text = StrConv(J001434.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001434.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001434.Text, Nothing) Then           '数字チェック
 
             J001434.Text = 0
             If ErrFlag = False Then
@@ -1887,7 +1887,7 @@ Partial Public Class J07025F画
         End If
 
         J001534.Text = StrConv(J001534.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001534.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001534.Text, Nothing) Then           '数字チェック
 
             J001534.Text = 0
             If ErrFlag = False Then
@@ -1899,7 +1899,7 @@ Partial Public Class J07025F画
         End If
 
         J001135.Text = StrConv(J001135.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001135.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001135.Text, Nothing) Then           '数字チェック
 
             J001135.Text = 0
             If ErrFlag = False Then
@@ -1911,7 +1911,7 @@ Partial Public Class J07025F画
         End If
 
         J001235.Text = StrConv(J001235.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001235.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001235.Text, Nothing) Then           '数字チェック
 
             J001235.Text = 0
             If ErrFlag = False Then
@@ -1923,7 +1923,7 @@ Partial Public Class J07025F画
         End If
 
         J001435.Text = StrConv(J001435.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001435.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001435.Text, Nothing) Then           '数字チェック
 
             J001435.Text = 0
             If ErrFlag = False Then
@@ -1935,7 +1935,7 @@ Partial Public Class J07025F画
         End If
 
         J001535.Text = StrConv(J001535.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001535.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001535.Text, Nothing) Then           '数字チェック
 
             J001535.Text = 0
             If ErrFlag = False Then
@@ -1947,7 +1947,7 @@ Partial Public Class J07025F画
         End If
 
         J001136.Text = StrConv(J001136.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001136.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001136.Text, Nothing) Then           '数字チェック
 
             J001136.Text = 0
             If ErrFlag = False Then
@@ -1959,7 +1959,7 @@ Partial Public Class J07025F画
         End If
 
         J001236.Text = StrConv(J001236.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001236.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001236.Text, Nothing) Then           '数字チェック
 
             J001236.Text = 0
             If ErrFlag = False Then
@@ -1971,7 +1971,7 @@ Partial Public Class J07025F画
         End If
 
         J001436.Text = StrConv(J001436.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001436.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001436.Text, Nothing) Then           '数字チェック
 
             J001436.Text = 0
             If ErrFlag = False Then
@@ -1985,7 +1985,7 @@ Partial Public Class J07025F画
         ' This is the last field checked and the lowest in focus priority. It becomes the focus
         ' target only when no earlier box failed.
         J001536.Text = StrConv(J001536.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001536.Text) Then           '数字チェック
+        If Not Decimal.TryParse(J001536.Text, Nothing) Then           '数字チェック
 
             J001536.Text = 0
             If ErrFlag = False Then

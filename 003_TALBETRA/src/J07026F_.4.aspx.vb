@@ -16,15 +16,15 @@ Partial Public Class J07026F画
         ' Nothing when Focus is called at the end.
         Dim Move_Obj As Web.UI.WebControls.TextBox = Nothing    '移動するオブジェクト
 
-        ' This must run before IsNumeric. Full-width input such as "１，２３４" becomes "1,234" here
+        ' This must run before Decimal.TryParse. Full-width input such as "１，２３４" becomes "1,234" here
         ' and then passes the check. Narrow also converts a full-width comma, not only digits. The
         ' converted text is written back to the box, so the user sees the half-width form even
         ' when the value later fails.
         J001101.Text = StrConv(J001101.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001101.Text) Then
-            ' An empty box also fails IsNumeric, so leaving an amount blank counts as an error:
+        If Not Decimal.TryParse(J001101.Text, Nothing) Then
+            ' An empty box also fails Decimal.TryParse, so leaving an amount blank counts as an error:
             ' the box shows "0" and the warning appears. The Integer 0 is converted to the text
             ' "0" on assignment.
             J001101.Text = 0
@@ -41,7 +41,7 @@ Partial Public Class J07026F画
             ' decimal places. For example, "1234567" becomes "1,234,567", and "1234.6" is rounded
             ' to "1,235". The final 0 in the pattern makes zero show as "0" rather than an empty
             ' box. The number of # signs does not cap the length, so "1234567890123" becomes
-            ' "1,234,567,890,123". The commas stay in the text, and IsNumeric and Decimal.Parse
+            ' "1,234,567,890,123". The commas stay in the text, and Decimal.TryParse and Decimal.Parse
             ' both accept them, so a later call reads the value back and produces the same text.
             J001101.Text = String.Format("{0:###,###,###,##0}", CDec(J001101.Text))
         End If
@@ -50,7 +50,7 @@ Partial Public Class J07026F画
         J001201.Text = StrConv(J001201.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001201.Text) Then
+        If Not Decimal.TryParse(J001201.Text, Nothing) Then
             J001201.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -66,7 +66,7 @@ Partial Public Class J07026F画
         J001401.Text = StrConv(J001401.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001401.Text) Then
+        If Not Decimal.TryParse(J001401.Text, Nothing) Then
             J001401.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -80,7 +80,7 @@ Partial Public Class J07026F画
         J001501.Text = StrConv(J001501.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001501.Text) Then
+        If Not Decimal.TryParse(J001501.Text, Nothing) Then
             J001501.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -94,7 +94,7 @@ Partial Public Class J07026F画
         J001601.Text = StrConv(J001601.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001601.Text) Then
+        If Not Decimal.TryParse(J001601.Text, Nothing) Then
             J001601.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -111,7 +111,7 @@ Partial Public Class J07026F画
         J001102.Text = StrConv(J001102.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001102.Text) Then
+        If Not Decimal.TryParse(J001102.Text, Nothing) Then
             J001102.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -125,7 +125,7 @@ Partial Public Class J07026F画
         J001202.Text = StrConv(J001202.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001202.Text) Then
+        If Not Decimal.TryParse(J001202.Text, Nothing) Then
             J001202.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -139,7 +139,7 @@ Partial Public Class J07026F画
         J001402.Text = StrConv(J001402.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001402.Text) Then
+        If Not Decimal.TryParse(J001402.Text, Nothing) Then
             J001402.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -153,7 +153,7 @@ Partial Public Class J07026F画
         J001502.Text = StrConv(J001502.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001502.Text) Then
+        If Not Decimal.TryParse(J001502.Text, Nothing) Then
             J001502.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -167,7 +167,7 @@ Partial Public Class J07026F画
         J001602.Text = StrConv(J001602.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001602.Text) Then
+        If Not Decimal.TryParse(J001602.Text, Nothing) Then
             J001602.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -183,7 +183,7 @@ Partial Public Class J07026F画
         J001103.Text = StrConv(J001103.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001103.Text) Then
+        If Not Decimal.TryParse(J001103.Text, Nothing) Then
             J001103.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -197,7 +197,7 @@ Partial Public Class J07026F画
         J001203.Text = StrConv(J001203.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001203.Text) Then
+        If Not Decimal.TryParse(J001203.Text, Nothing) Then
             J001203.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -211,7 +211,7 @@ Partial Public Class J07026F画
         J001403.Text = StrConv(J001403.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001403.Text) Then
+        If Not Decimal.TryParse(J001403.Text, Nothing) Then
             J001403.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -225,7 +225,7 @@ Partial Public Class J07026F画
         J001503.Text = StrConv(J001503.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001503.Text) Then
+        If Not Decimal.TryParse(J001503.Text, Nothing) Then
             J001503.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -239,7 +239,7 @@ Partial Public Class J07026F画
         J001603.Text = StrConv(J001603.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001603.Text) Then
+        If Not Decimal.TryParse(J001603.Text, Nothing) Then
             J001603.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -255,7 +255,7 @@ Partial Public Class J07026F画
         J001104.Text = StrConv(J001104.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001104.Text) Then
+        If Not Decimal.TryParse(J001104.Text, Nothing) Then
             J001104.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -269,7 +269,7 @@ Partial Public Class J07026F画
         J001204.Text = StrConv(J001204.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001204.Text) Then
+        If Not Decimal.TryParse(J001204.Text, Nothing) Then
             J001204.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -283,7 +283,7 @@ Partial Public Class J07026F画
         J001404.Text = StrConv(J001404.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001404.Text) Then
+        If Not Decimal.TryParse(J001404.Text, Nothing) Then
             J001404.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -297,7 +297,7 @@ Partial Public Class J07026F画
         J001504.Text = StrConv(J001504.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001504.Text) Then
+        If Not Decimal.TryParse(J001504.Text, Nothing) Then
             J001504.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -311,7 +311,7 @@ Partial Public Class J07026F画
         J001604.Text = StrConv(J001604.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001604.Text) Then
+        If Not Decimal.TryParse(J001604.Text, Nothing) Then
             J001604.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -327,7 +327,7 @@ Partial Public Class J07026F画
         J001105.Text = StrConv(J001105.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001105.Text) Then
+        If Not Decimal.TryParse(J001105.Text, Nothing) Then
             J001105.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -341,7 +341,7 @@ Partial Public Class J07026F画
         J001205.Text = StrConv(J001205.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001205.Text) Then
+        If Not Decimal.TryParse(J001205.Text, Nothing) Then
             J001205.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -355,7 +355,7 @@ Partial Public Class J07026F画
         J001405.Text = StrConv(J001405.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001405.Text) Then
+        If Not Decimal.TryParse(J001405.Text, Nothing) Then
             J001405.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -369,7 +369,7 @@ Partial Public Class J07026F画
         J001505.Text = StrConv(J001505.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001505.Text) Then
+        If Not Decimal.TryParse(J001505.Text, Nothing) Then
             J001505.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -383,7 +383,7 @@ Partial Public Class J07026F画
         J001605.Text = StrConv(J001605.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001605.Text) Then
+        If Not Decimal.TryParse(J001605.Text, Nothing) Then
             J001605.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -399,7 +399,7 @@ Partial Public Class J07026F画
         J001106.Text = StrConv(J001106.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001106.Text) Then
+        If Not Decimal.TryParse(J001106.Text, Nothing) Then
             J001106.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -413,7 +413,7 @@ Partial Public Class J07026F画
         J001206.Text = StrConv(J001206.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001206.Text) Then
+        If Not Decimal.TryParse(J001206.Text, Nothing) Then
             J001206.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -427,7 +427,7 @@ Partial Public Class J07026F画
         J001406.Text = StrConv(J001406.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001406.Text) Then
+        If Not Decimal.TryParse(J001406.Text, Nothing) Then
             J001406.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -441,7 +441,7 @@ Partial Public Class J07026F画
         J001506.Text = StrConv(J001506.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001506.Text) Then
+        If Not Decimal.TryParse(J001506.Text, Nothing) Then
             J001506.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -455,7 +455,7 @@ Partial Public Class J07026F画
         J001606.Text = StrConv(J001606.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001606.Text) Then
+        If Not Decimal.TryParse(J001606.Text, Nothing) Then
             J001606.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -471,7 +471,7 @@ Partial Public Class J07026F画
         J001107.Text = StrConv(J001107.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001107.Text) Then
+        If Not Decimal.TryParse(J001107.Text, Nothing) Then
             J001107.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -485,7 +485,7 @@ Partial Public Class J07026F画
         J001207.Text = StrConv(J001207.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001207.Text) Then
+        If Not Decimal.TryParse(J001207.Text, Nothing) Then
             J001207.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -499,7 +499,7 @@ Partial Public Class J07026F画
         J001407.Text = StrConv(J001407.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001407.Text) Then
+        If Not Decimal.TryParse(J001407.Text, Nothing) Then
             J001407.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -513,7 +513,7 @@ Partial Public Class J07026F画
         J001507.Text = StrConv(J001507.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001507.Text) Then
+        If Not Decimal.TryParse(J001507.Text, Nothing) Then
             J001507.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -527,7 +527,7 @@ Partial Public Class J07026F画
         J001607.Text = StrConv(J001607.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001607.Text) Then
+        If Not Decimal.TryParse(J001607.Text, Nothing) Then
             J001607.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -543,7 +543,7 @@ Partial Public Class J07026F画
         J001108.Text = StrConv(J001108.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001108.Text) Then
+        If Not Decimal.TryParse(J001108.Text, Nothing) Then
             J001108.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -557,7 +557,7 @@ Partial Public Class J07026F画
         J001208.Text = StrConv(J001208.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001208.Text) Then
+        If Not Decimal.TryParse(J001208.Text, Nothing) Then
             J001208.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -571,7 +571,7 @@ Partial Public Class J07026F画
         J001408.Text = StrConv(J001408.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001408.Text) Then
+        If Not Decimal.TryParse(J001408.Text, Nothing) Then
             J001408.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -585,7 +585,7 @@ Partial Public Class J07026F画
         J001508.Text = StrConv(J001508.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001508.Text) Then
+        If Not Decimal.TryParse(J001508.Text, Nothing) Then
             J001508.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -599,7 +599,7 @@ Partial Public Class J07026F画
         J001608.Text = StrConv(J001608.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001608.Text) Then
+        If Not Decimal.TryParse(J001608.Text, Nothing) Then
             J001608.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -615,7 +615,7 @@ Partial Public Class J07026F画
         J001109.Text = StrConv(J001109.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001109.Text) Then
+        If Not Decimal.TryParse(J001109.Text, Nothing) Then
             J001109.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -629,7 +629,7 @@ Partial Public Class J07026F画
         J001209.Text = StrConv(J001209.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001209.Text) Then
+        If Not Decimal.TryParse(J001209.Text, Nothing) Then
             J001209.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -643,7 +643,7 @@ Partial Public Class J07026F画
         J001409.Text = StrConv(J001409.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001409.Text) Then
+        If Not Decimal.TryParse(J001409.Text, Nothing) Then
             J001409.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -657,7 +657,7 @@ Partial Public Class J07026F画
         J001509.Text = StrConv(J001509.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001509.Text) Then
+        If Not Decimal.TryParse(J001509.Text, Nothing) Then
             J001509.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -671,7 +671,7 @@ Partial Public Class J07026F画
         J001609.Text = StrConv(J001609.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001609.Text) Then
+        If Not Decimal.TryParse(J001609.Text, Nothing) Then
             J001609.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -687,7 +687,7 @@ Partial Public Class J07026F画
         J001110.Text = StrConv(J001110.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001110.Text) Then
+        If Not Decimal.TryParse(J001110.Text, Nothing) Then
             J001110.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -701,7 +701,7 @@ Partial Public Class J07026F画
         J001210.Text = StrConv(J001210.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001210.Text) Then
+        If Not Decimal.TryParse(J001210.Text, Nothing) Then
             J001210.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -715,7 +715,7 @@ Partial Public Class J07026F画
         J001410.Text = StrConv(J001410.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001410.Text) Then
+        If Not Decimal.TryParse(J001410.Text, Nothing) Then
             J001410.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -729,7 +729,7 @@ Partial Public Class J07026F画
         J001510.Text = StrConv(J001510.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001510.Text) Then
+        If Not Decimal.TryParse(J001510.Text, Nothing) Then
             J001510.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -743,7 +743,7 @@ Partial Public Class J07026F画
         J001610.Text = StrConv(J001610.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001610.Text) Then
+        If Not Decimal.TryParse(J001610.Text, Nothing) Then
             J001610.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -759,7 +759,7 @@ Partial Public Class J07026F画
         J001111.Text = StrConv(J001111.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001111.Text) Then
+        If Not Decimal.TryParse(J001111.Text, Nothing) Then
             J001111.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -773,7 +773,7 @@ Partial Public Class J07026F画
         J001211.Text = StrConv(J001211.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001211.Text) Then
+        If Not Decimal.TryParse(J001211.Text, Nothing) Then
             J001211.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -787,7 +787,7 @@ Partial Public Class J07026F画
         J001411.Text = StrConv(J001411.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001411.Text) Then
+        If Not Decimal.TryParse(J001411.Text, Nothing) Then
             J001411.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -801,7 +801,7 @@ Partial Public Class J07026F画
         J001511.Text = StrConv(J001511.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001511.Text) Then
+        If Not Decimal.TryParse(J001511.Text, Nothing) Then
             J001511.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -815,7 +815,7 @@ Partial Public Class J07026F画
         J001611.Text = StrConv(J001611.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001611.Text) Then
+        If Not Decimal.TryParse(J001611.Text, Nothing) Then
             J001611.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -830,7 +830,7 @@ Partial Public Class J07026F画
         J001112.Text = StrConv(J001112.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001112.Text) Then
+        If Not Decimal.TryParse(J001112.Text, Nothing) Then
             J001112.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -844,7 +844,7 @@ Partial Public Class J07026F画
         J001212.Text = StrConv(J001212.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001212.Text) Then
+        If Not Decimal.TryParse(J001212.Text, Nothing) Then
             J001212.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -858,7 +858,7 @@ Partial Public Class J07026F画
         J001412.Text = StrConv(J001412.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001412.Text) Then
+        If Not Decimal.TryParse(J001412.Text, Nothing) Then
             J001412.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -872,7 +872,7 @@ Partial Public Class J07026F画
         J001512.Text = StrConv(J001512.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001512.Text) Then
+        If Not Decimal.TryParse(J001512.Text, Nothing) Then
             J001512.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -886,7 +886,7 @@ Partial Public Class J07026F画
         J001612.Text = StrConv(J001612.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001612.Text) Then
+        If Not Decimal.TryParse(J001612.Text, Nothing) Then
             J001612.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -902,7 +902,7 @@ Partial Public Class J07026F画
         J001113.Text = StrConv(J001113.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001113.Text) Then
+        If Not Decimal.TryParse(J001113.Text, Nothing) Then
             J001113.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -916,7 +916,7 @@ Partial Public Class J07026F画
         J001213.Text = StrConv(J001213.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001213.Text) Then
+        If Not Decimal.TryParse(J001213.Text, Nothing) Then
             J001213.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -930,7 +930,7 @@ Partial Public Class J07026F画
         J001413.Text = StrConv(J001413.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001413.Text) Then
+        If Not Decimal.TryParse(J001413.Text, Nothing) Then
             J001413.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -944,7 +944,7 @@ Partial Public Class J07026F画
         J001513.Text = StrConv(J001513.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001513.Text) Then
+        If Not Decimal.TryParse(J001513.Text, Nothing) Then
             J001513.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -958,7 +958,7 @@ Partial Public Class J07026F画
         J001613.Text = StrConv(J001613.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001613.Text) Then
+        If Not Decimal.TryParse(J001613.Text, Nothing) Then
             J001613.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -974,7 +974,7 @@ Partial Public Class J07026F画
         J001114.Text = StrConv(J001114.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001114.Text) Then
+        If Not Decimal.TryParse(J001114.Text, Nothing) Then
             J001114.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -988,7 +988,7 @@ Partial Public Class J07026F画
         J001214.Text = StrConv(J001214.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001214.Text) Then
+        If Not Decimal.TryParse(J001214.Text, Nothing) Then
             J001214.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1002,7 +1002,7 @@ Partial Public Class J07026F画
         J001414.Text = StrConv(J001414.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001414.Text) Then
+        If Not Decimal.TryParse(J001414.Text, Nothing) Then
             J001414.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1016,7 +1016,7 @@ Partial Public Class J07026F画
         J001514.Text = StrConv(J001514.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001514.Text) Then
+        If Not Decimal.TryParse(J001514.Text, Nothing) Then
             J001514.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1030,7 +1030,7 @@ Partial Public Class J07026F画
         J001614.Text = StrConv(J001614.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001614.Text) Then
+        If Not Decimal.TryParse(J001614.Text, Nothing) Then
             J001614.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1046,7 +1046,7 @@ Partial Public Class J07026F画
         J001115.Text = StrConv(J001115.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001115.Text) Then
+        If Not Decimal.TryParse(J001115.Text, Nothing) Then
             J001115.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1060,7 +1060,7 @@ Partial Public Class J07026F画
         J001215.Text = StrConv(J001215.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001215.Text) Then
+        If Not Decimal.TryParse(J001215.Text, Nothing) Then
             J001215.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1074,7 +1074,7 @@ Partial Public Class J07026F画
         J001415.Text = StrConv(J001415.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001415.Text) Then
+        If Not Decimal.TryParse(J001415.Text, Nothing) Then
             J001415.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1088,7 +1088,7 @@ Partial Public Class J07026F画
         J001515.Text = StrConv(J001515.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001515.Text) Then
+        If Not Decimal.TryParse(J001515.Text, Nothing) Then
             J001515.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1102,7 +1102,7 @@ Partial Public Class J07026F画
         J001615.Text = StrConv(J001615.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001615.Text) Then
+        If Not Decimal.TryParse(J001615.Text, Nothing) Then
             J001615.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1117,7 +1117,7 @@ Partial Public Class J07026F画
         J001116.Text = StrConv(J001116.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001116.Text) Then
+        If Not Decimal.TryParse(J001116.Text, Nothing) Then
             J001116.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1131,7 +1131,7 @@ Partial Public Class J07026F画
         J001216.Text = StrConv(J001216.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001216.Text) Then
+        If Not Decimal.TryParse(J001216.Text, Nothing) Then
             J001216.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1145,7 +1145,7 @@ Partial Public Class J07026F画
         J001416.Text = StrConv(J001416.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001416.Text) Then
+        If Not Decimal.TryParse(J001416.Text, Nothing) Then
             J001416.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1159,7 +1159,7 @@ Partial Public Class J07026F画
         J001516.Text = StrConv(J001516.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001516.Text) Then
+        If Not Decimal.TryParse(J001516.Text, Nothing) Then
             J001516.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1173,7 +1173,7 @@ Partial Public Class J07026F画
         J001616.Text = StrConv(J001616.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001616.Text) Then
+        If Not Decimal.TryParse(J001616.Text, Nothing) Then
             J001616.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1189,7 +1189,7 @@ Partial Public Class J07026F画
         J001117.Text = StrConv(J001117.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001117.Text) Then
+        If Not Decimal.TryParse(J001117.Text, Nothing) Then
             J001117.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1203,7 +1203,7 @@ Partial Public Class J07026F画
         J001217.Text = StrConv(J001217.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001217.Text) Then
+        If Not Decimal.TryParse(J001217.Text, Nothing) Then
             J001217.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1217,7 +1217,7 @@ Partial Public Class J07026F画
         J001417.Text = StrConv(J001417.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001417.Text) Then
+        If Not Decimal.TryParse(J001417.Text, Nothing) Then
             J001417.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1231,7 +1231,7 @@ Partial Public Class J07026F画
         J001517.Text = StrConv(J001517.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001517.Text) Then
+        If Not Decimal.TryParse(J001517.Text, Nothing) Then
             J001517.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1245,7 +1245,7 @@ Partial Public Class J07026F画
         J001617.Text = StrConv(J001617.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001617.Text) Then
+        If Not Decimal.TryParse(J001617.Text, Nothing) Then
             J001617.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1261,7 +1261,7 @@ Partial Public Class J07026F画
         J001118.Text = StrConv(J001118.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001118.Text) Then
+        If Not Decimal.TryParse(J001118.Text, Nothing) Then
             J001118.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1275,7 +1275,7 @@ Partial Public Class J07026F画
         J001218.Text = StrConv(J001218.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001218.Text) Then
+        If Not Decimal.TryParse(J001218.Text, Nothing) Then
             J001218.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1289,7 +1289,7 @@ Partial Public Class J07026F画
         J001418.Text = StrConv(J001418.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001418.Text) Then
+        If Not Decimal.TryParse(J001418.Text, Nothing) Then
             J001418.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1303,7 +1303,7 @@ Partial Public Class J07026F画
         J001518.Text = StrConv(J001518.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001518.Text) Then
+        If Not Decimal.TryParse(J001518.Text, Nothing) Then
             J001518.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1317,7 +1317,7 @@ Partial Public Class J07026F画
         J001618.Text = StrConv(J001618.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001618.Text) Then
+        If Not Decimal.TryParse(J001618.Text, Nothing) Then
             J001618.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1333,7 +1333,7 @@ Partial Public Class J07026F画
         J001119.Text = StrConv(J001119.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001119.Text) Then
+        If Not Decimal.TryParse(J001119.Text, Nothing) Then
             J001119.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1347,7 +1347,7 @@ Partial Public Class J07026F画
         J001219.Text = StrConv(J001219.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001219.Text) Then
+        If Not Decimal.TryParse(J001219.Text, Nothing) Then
             J001219.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1361,7 +1361,7 @@ Partial Public Class J07026F画
         J001419.Text = StrConv(J001419.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001419.Text) Then
+        If Not Decimal.TryParse(J001419.Text, Nothing) Then
             J001419.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1375,7 +1375,7 @@ Partial Public Class J07026F画
         J001519.Text = StrConv(J001519.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001519.Text) Then
+        If Not Decimal.TryParse(J001519.Text, Nothing) Then
             J001519.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1391,7 +1391,7 @@ Partial Public Class J07026F画
         J001619.Text = StrConv(J001619.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001619.Text) Then
+        If Not Decimal.TryParse(J001619.Text, Nothing) Then
             J001619.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1408,7 +1408,7 @@ Partial Public Class J07026F画
         J001120.Text = StrConv(J001120.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001120.Text) Then
+        If Not Decimal.TryParse(J001120.Text, Nothing) Then
             J001120.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1422,7 +1422,7 @@ Partial Public Class J07026F画
         J001220.Text = StrConv(J001220.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001220.Text) Then
+        If Not Decimal.TryParse(J001220.Text, Nothing) Then
             J001220.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1436,7 +1436,7 @@ Partial Public Class J07026F画
         J001420.Text = StrConv(J001420.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001420.Text) Then
+        If Not Decimal.TryParse(J001420.Text, Nothing) Then
             J001420.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1450,7 +1450,7 @@ Partial Public Class J07026F画
         J001520.Text = StrConv(J001520.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001520.Text) Then
+        If Not Decimal.TryParse(J001520.Text, Nothing) Then
             J001520.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1465,7 +1465,7 @@ Partial Public Class J07026F画
         J001121.Text = StrConv(J001121.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001121.Text) Then
+        If Not Decimal.TryParse(J001121.Text, Nothing) Then
             J001121.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1479,7 +1479,7 @@ Partial Public Class J07026F画
         J001221.Text = StrConv(J001221.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001221.Text) Then
+        If Not Decimal.TryParse(J001221.Text, Nothing) Then
             J001221.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1493,7 +1493,7 @@ Partial Public Class J07026F画
         J001421.Text = StrConv(J001421.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001421.Text) Then
+        If Not Decimal.TryParse(J001421.Text, Nothing) Then
             J001421.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1507,7 +1507,7 @@ Partial Public Class J07026F画
         J001521.Text = StrConv(J001521.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001521.Text) Then
+        If Not Decimal.TryParse(J001521.Text, Nothing) Then
             J001521.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1523,7 +1523,7 @@ Partial Public Class J07026F画
         J001122.Text = StrConv(J001122.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001122.Text) Then
+        If Not Decimal.TryParse(J001122.Text, Nothing) Then
             J001122.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1537,7 +1537,7 @@ Partial Public Class J07026F画
         J001222.Text = StrConv(J001222.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001222.Text) Then
+        If Not Decimal.TryParse(J001222.Text, Nothing) Then
             J001222.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1551,7 +1551,7 @@ Partial Public Class J07026F画
         J001422.Text = StrConv(J001422.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001422.Text) Then
+        If Not Decimal.TryParse(J001422.Text, Nothing) Then
             J001422.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1565,7 +1565,7 @@ Partial Public Class J07026F画
         J001522.Text = StrConv(J001522.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001522.Text) Then
+        If Not Decimal.TryParse(J001522.Text, Nothing) Then
             J001522.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1580,7 +1580,7 @@ Partial Public Class J07026F画
         J001123.Text = StrConv(J001123.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001123.Text) Then
+        If Not Decimal.TryParse(J001123.Text, Nothing) Then
             J001123.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1594,7 +1594,7 @@ Partial Public Class J07026F画
         J001223.Text = StrConv(J001223.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001223.Text) Then
+        If Not Decimal.TryParse(J001223.Text, Nothing) Then
             J001223.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1608,7 +1608,7 @@ Partial Public Class J07026F画
         J001423.Text = StrConv(J001423.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001423.Text) Then
+        If Not Decimal.TryParse(J001423.Text, Nothing) Then
             J001423.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1622,7 +1622,7 @@ Partial Public Class J07026F画
         J001523.Text = StrConv(J001523.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001523.Text) Then
+        If Not Decimal.TryParse(J001523.Text, Nothing) Then
             J001523.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1638,7 +1638,7 @@ Partial Public Class J07026F画
         J001124.Text = StrConv(J001124.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001124.Text) Then
+        If Not Decimal.TryParse(J001124.Text, Nothing) Then
             J001124.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1652,7 +1652,7 @@ Partial Public Class J07026F画
         J001224.Text = StrConv(J001224.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001224.Text) Then
+        If Not Decimal.TryParse(J001224.Text, Nothing) Then
             J001224.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1666,7 +1666,7 @@ Partial Public Class J07026F画
         J001424.Text = StrConv(J001424.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001424.Text) Then
+        If Not Decimal.TryParse(J001424.Text, Nothing) Then
             J001424.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1680,7 +1680,7 @@ Partial Public Class J07026F画
         J001524.Text = StrConv(J001524.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001524.Text) Then
+        If Not Decimal.TryParse(J001524.Text, Nothing) Then
             J001524.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1695,7 +1695,7 @@ Partial Public Class J07026F画
         J001125.Text = StrConv(J001125.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001125.Text) Then
+        If Not Decimal.TryParse(J001125.Text, Nothing) Then
             J001125.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1709,7 +1709,7 @@ Partial Public Class J07026F画
         J001225.Text = StrConv(J001225.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001225.Text) Then
+        If Not Decimal.TryParse(J001225.Text, Nothing) Then
             J001225.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1723,7 +1723,7 @@ Partial Public Class J07026F画
         J001425.Text = StrConv(J001425.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001425.Text) Then
+        If Not Decimal.TryParse(J001425.Text, Nothing) Then
             J001425.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1737,7 +1737,7 @@ Partial Public Class J07026F画
         J001525.Text = StrConv(J001525.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001525.Text) Then
+        If Not Decimal.TryParse(J001525.Text, Nothing) Then
             J001525.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1753,7 +1753,7 @@ Partial Public Class J07026F画
         J001126.Text = StrConv(J001126.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001126.Text) Then
+        If Not Decimal.TryParse(J001126.Text, Nothing) Then
             J001126.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1767,7 +1767,7 @@ Partial Public Class J07026F画
         J001226.Text = StrConv(J001226.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001226.Text) Then
+        If Not Decimal.TryParse(J001226.Text, Nothing) Then
             J001226.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1781,7 +1781,7 @@ Partial Public Class J07026F画
         J001426.Text = StrConv(J001426.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001426.Text) Then
+        If Not Decimal.TryParse(J001426.Text, Nothing) Then
             J001426.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1795,7 +1795,7 @@ Partial Public Class J07026F画
         J001526.Text = StrConv(J001526.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001526.Text) Then
+        If Not Decimal.TryParse(J001526.Text, Nothing) Then
             J001526.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1810,7 +1810,7 @@ Partial Public Class J07026F画
         J001127.Text = StrConv(J001127.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001127.Text) Then
+        If Not Decimal.TryParse(J001127.Text, Nothing) Then
             J001127.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1824,7 +1824,7 @@ Partial Public Class J07026F画
         J001227.Text = StrConv(J001227.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001227.Text) Then
+        If Not Decimal.TryParse(J001227.Text, Nothing) Then
             J001227.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1838,7 +1838,7 @@ Partial Public Class J07026F画
         J001427.Text = StrConv(J001427.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001427.Text) Then
+        If Not Decimal.TryParse(J001427.Text, Nothing) Then
             J001427.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1852,7 +1852,7 @@ Partial Public Class J07026F画
         J001527.Text = StrConv(J001527.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001527.Text) Then
+        If Not Decimal.TryParse(J001527.Text, Nothing) Then
             J001527.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1868,7 +1868,7 @@ Partial Public Class J07026F画
         J001128.Text = StrConv(J001128.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001128.Text) Then
+        If Not Decimal.TryParse(J001128.Text, Nothing) Then
             J001128.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1882,7 +1882,7 @@ Partial Public Class J07026F画
         J001228.Text = StrConv(J001228.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001228.Text) Then
+        If Not Decimal.TryParse(J001228.Text, Nothing) Then
             J001228.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1896,7 +1896,7 @@ Partial Public Class J07026F画
         J001428.Text = StrConv(J001428.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001428.Text) Then
+        If Not Decimal.TryParse(J001428.Text, Nothing) Then
             J001428.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1910,7 +1910,7 @@ Partial Public Class J07026F画
         J001528.Text = StrConv(J001528.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001528.Text) Then
+        If Not Decimal.TryParse(J001528.Text, Nothing) Then
             J001528.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1925,7 +1925,7 @@ Partial Public Class J07026F画
         J001129.Text = StrConv(J001129.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001129.Text) Then
+        If Not Decimal.TryParse(J001129.Text, Nothing) Then
             J001129.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1939,7 +1939,7 @@ Partial Public Class J07026F画
         J001229.Text = StrConv(J001229.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001229.Text) Then
+        If Not Decimal.TryParse(J001229.Text, Nothing) Then
             J001229.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1953,7 +1953,7 @@ Partial Public Class J07026F画
         J001429.Text = StrConv(J001429.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001429.Text) Then
+        If Not Decimal.TryParse(J001429.Text, Nothing) Then
             J001429.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1967,7 +1967,7 @@ Partial Public Class J07026F画
         J001529.Text = StrConv(J001529.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001529.Text) Then
+        If Not Decimal.TryParse(J001529.Text, Nothing) Then
             J001529.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1983,7 +1983,7 @@ Partial Public Class J07026F画
         J001130.Text = StrConv(J001130.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001130.Text) Then
+        If Not Decimal.TryParse(J001130.Text, Nothing) Then
             J001130.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -1997,7 +1997,7 @@ Partial Public Class J07026F画
         J001230.Text = StrConv(J001230.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001230.Text) Then
+        If Not Decimal.TryParse(J001230.Text, Nothing) Then
             J001230.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -2011,7 +2011,7 @@ Partial Public Class J07026F画
         J001430.Text = StrConv(J001430.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001430.Text) Then
+        If Not Decimal.TryParse(J001430.Text, Nothing) Then
             J001430.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -2025,7 +2025,7 @@ Partial Public Class J07026F画
         J001530.Text = StrConv(J001530.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001530.Text) Then
+        If Not Decimal.TryParse(J001530.Text, Nothing) Then
             J001530.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -2040,7 +2040,7 @@ Partial Public Class J07026F画
         J001131.Text = StrConv(J001131.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001131.Text) Then
+        If Not Decimal.TryParse(J001131.Text, Nothing) Then
             J001131.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -2054,7 +2054,7 @@ Partial Public Class J07026F画
         J001231.Text = StrConv(J001231.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001231.Text) Then
+        If Not Decimal.TryParse(J001231.Text, Nothing) Then
             J001231.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -2068,7 +2068,7 @@ Partial Public Class J07026F画
         J001431.Text = StrConv(J001431.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001431.Text) Then
+        If Not Decimal.TryParse(J001431.Text, Nothing) Then
             J001431.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -2082,7 +2082,7 @@ Partial Public Class J07026F画
         J001531.Text = StrConv(J001531.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001531.Text) Then
+        If Not Decimal.TryParse(J001531.Text, Nothing) Then
             J001531.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -2098,7 +2098,7 @@ Partial Public Class J07026F画
         J001132.Text = StrConv(J001132.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001132.Text) Then
+        If Not Decimal.TryParse(J001132.Text, Nothing) Then
             J001132.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -2112,7 +2112,7 @@ Partial Public Class J07026F画
         J001232.Text = StrConv(J001232.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001232.Text) Then
+        If Not Decimal.TryParse(J001232.Text, Nothing) Then
             J001232.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -2126,7 +2126,7 @@ Partial Public Class J07026F画
         J001432.Text = StrConv(J001432.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001432.Text) Then
+        If Not Decimal.TryParse(J001432.Text, Nothing) Then
             J001432.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -2140,7 +2140,7 @@ Partial Public Class J07026F画
         J001532.Text = StrConv(J001532.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001532.Text) Then
+        If Not Decimal.TryParse(J001532.Text, Nothing) Then
             J001532.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -2155,7 +2155,7 @@ Partial Public Class J07026F画
         J001133.Text = StrConv(J001133.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001133.Text) Then
+        If Not Decimal.TryParse(J001133.Text, Nothing) Then
             J001133.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -2169,7 +2169,7 @@ Partial Public Class J07026F画
         J001233.Text = StrConv(J001233.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001233.Text) Then
+        If Not Decimal.TryParse(J001233.Text, Nothing) Then
             J001233.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -2183,7 +2183,7 @@ Partial Public Class J07026F画
         J001433.Text = StrConv(J001433.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001433.Text) Then
+        If Not Decimal.TryParse(J001433.Text, Nothing) Then
             J001433.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -2197,7 +2197,7 @@ Partial Public Class J07026F画
         J001533.Text = StrConv(J001533.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001533.Text) Then
+        If Not Decimal.TryParse(J001533.Text, Nothing) Then
             J001533.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -2213,7 +2213,7 @@ Partial Public Class J07026F画
         J001134.Text = StrConv(J001134.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001134.Text) Then
+        If Not Decimal.TryParse(J001134.Text, Nothing) Then
             J001134.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -2227,7 +2227,7 @@ Partial Public Class J07026F画
         J001234.Text = StrConv(J001234.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001234.Text) Then
+        If Not Decimal.TryParse(J001234.Text, Nothing) Then
             J001234.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -2241,7 +2241,7 @@ Partial Public Class J07026F画
         J001434.Text = StrConv(J001434.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001434.Text) Then
+        If Not Decimal.TryParse(J001434.Text, Nothing) Then
             J001434.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -2255,7 +2255,7 @@ Partial Public Class J07026F画
         J001534.Text = StrConv(J001534.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001534.Text) Then
+        If Not Decimal.TryParse(J001534.Text, Nothing) Then
             J001534.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -2270,7 +2270,7 @@ Partial Public Class J07026F画
         J001135.Text = StrConv(J001135.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001135.Text) Then
+        If Not Decimal.TryParse(J001135.Text, Nothing) Then
             J001135.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -2284,7 +2284,7 @@ Partial Public Class J07026F画
         J001235.Text = StrConv(J001235.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001235.Text) Then
+        If Not Decimal.TryParse(J001235.Text, Nothing) Then
             J001235.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -2298,7 +2298,7 @@ Partial Public Class J07026F画
         J001435.Text = StrConv(J001435.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001435.Text) Then
+        If Not Decimal.TryParse(J001435.Text, Nothing) Then
             J001435.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -2312,7 +2312,7 @@ Partial Public Class J07026F画
         J001535.Text = StrConv(J001535.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001535.Text) Then
+        If Not Decimal.TryParse(J001535.Text, Nothing) Then
             J001535.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -2328,7 +2328,7 @@ Partial Public Class J07026F画
         J001136.Text = StrConv(J001136.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001136.Text) Then
+        If Not Decimal.TryParse(J001136.Text, Nothing) Then
             J001136.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -2342,7 +2342,7 @@ Partial Public Class J07026F画
         J001236.Text = StrConv(J001236.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001236.Text) Then
+        If Not Decimal.TryParse(J001236.Text, Nothing) Then
             J001236.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -2356,7 +2356,7 @@ Partial Public Class J07026F画
         J001436.Text = StrConv(J001436.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001436.Text) Then
+        If Not Decimal.TryParse(J001436.Text, Nothing) Then
             J001436.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then
@@ -2371,7 +2371,7 @@ Partial Public Class J07026F画
         J001536.Text = StrConv(J001536.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
 
         '数値型チェック
-        If Not IsNumeric(J001536.Text) Then
+        If Not Decimal.TryParse(J001536.Text, Nothing) Then
             J001536.Text = 0
             '最初のエラー個所に移動
             If Not Start_Flg Then

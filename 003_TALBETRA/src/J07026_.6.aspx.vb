@@ -17,13 +17,13 @@ Partial Public Class J07026画
         Dim Check_Focus As TextBox = Nothing
         Dim Gamen_Check_out_f As Boolean
 
-        ' The half-width conversion must come before IsNumeric. A value typed in full-width
+        ' The half-width conversion must come before Decimal.TryParse. A value typed in full-width
         ' digits, such as "１２３", becomes "123" so it is judged and parsed as a number. Without
         ' this step such entries would be treated as not numeric and reset to 0.
         J0011.Text = StrConv(J0011.Text, VbStrConv.Narrow)
-        If IsNumeric(J0011.Text) = False Then
+        If Decimal.TryParse(J0011.Text, Nothing) = False Then
             ' An entry that is not numeric is overwritten with "0", and so is an empty box,
-            ' because IsNumeric rejects an empty string. The Integer is converted to text
+            ' because Decimal.TryParse rejects an empty string. The Integer is converted to text
             ' implicitly. The user's original entry is not kept anywhere, so it cannot be shown
             ' again for correction.
             J0011.Text = 0
@@ -39,7 +39,7 @@ Partial Public Class J07026画
             ' at least one digit and keeps no decimal places, so a fraction is rounded. For
             ' example, "1234567.6" becomes "1,234,568", "0.4" becomes "0" and "-1234" becomes
             ' "-1,234". Longer numbers keep all their digits and are grouped the same way.
-            ' IsNumeric and Decimal.Parse both accept group separators, so a box already shown as
+            ' Decimal.TryParse and Decimal.Parse both accept group separators, so a box already shown as
             ' "1,234,568" passes the next check unchanged.
             J0011.Text = String.Format("{0:###,###,###,##0}", CDec(J0011.Text))
         End If
@@ -47,7 +47,7 @@ Partial Public Class J07026画
         ' A new numeric box needs its own block here, or it is never converted, validated or
         ' formatted.
         J0012.Text = StrConv(J0012.Text, VbStrConv.Narrow)
-        If IsNumeric(J0012.Text) = False Then
+        If Decimal.TryParse(J0012.Text, Nothing) = False Then
             J0012.Text = 0
             If Check_f = False Then
                 Check_f = True
@@ -57,7 +57,7 @@ Partial Public Class J07026画
             J0012.Text = String.Format("{0:###,###,###,##0}", CDec(J0012.Text))
         End If
         J0015.Text = StrConv(J0015.Text, VbStrConv.Narrow)
-        If IsNumeric(J0015.Text) = False Then
+        If Decimal.TryParse(J0015.Text, Nothing) = False Then
             J0015.Text = 0
             If Check_f = False Then
                 Check_f = True
@@ -67,7 +67,7 @@ Partial Public Class J07026画
             J0015.Text = String.Format("{0:###,###,###,##0}", CDec(J0015.Text))
         End If
         J0016.Text = StrConv(J0016.Text, VbStrConv.Narrow)
-        If IsNumeric(J0016.Text) = False Then
+        If Decimal.TryParse(J0016.Text, Nothing) = False Then
             J0016.Text = 0
             If Check_f = False Then
                 Check_f = True
@@ -77,7 +77,7 @@ Partial Public Class J07026画
             J0016.Text = String.Format("{0:###,###,###,##0}", CDec(J0016.Text))
         End If
         J0017.Text = StrConv(J0017.Text, VbStrConv.Narrow)
-        If IsNumeric(J0017.Text) = False Then
+        If Decimal.TryParse(J0017.Text, Nothing) = False Then
             J0017.Text = 0
             If Check_f = False Then
                 Check_f = True
@@ -87,7 +87,7 @@ Partial Public Class J07026画
             J0017.Text = String.Format("{0:###,###,###,##0}", CDec(J0017.Text))
         End If
         J0031.Text = StrConv(J0031.Text, VbStrConv.Narrow)
-        If IsNumeric(J0031.Text) = False Then
+        If Decimal.TryParse(J0031.Text, Nothing) = False Then
             J0031.Text = 0
             If Check_f = False Then
                 Check_f = True
@@ -97,7 +97,7 @@ Partial Public Class J07026画
             J0031.Text = String.Format("{0:###,###,###,##0}", CDec(J0031.Text))
         End If
         J0032.Text = StrConv(J0032.Text, VbStrConv.Narrow)
-        If IsNumeric(J0032.Text) = False Then
+        If Decimal.TryParse(J0032.Text, Nothing) = False Then
             J0032.Text = 0
             If Check_f = False Then
                 Check_f = True
@@ -107,7 +107,7 @@ Partial Public Class J07026画
             J0032.Text = String.Format("{0:###,###,###,##0}", CDec(J0032.Text))
         End If
         J0035.Text = StrConv(J0035.Text, VbStrConv.Narrow)
-        If IsNumeric(J0035.Text) = False Then
+        If Decimal.TryParse(J0035.Text, Nothing) = False Then
             J0035.Text = 0
             If Check_f = False Then
                 Check_f = True
@@ -117,7 +117,7 @@ Partial Public Class J07026画
             J0035.Text = String.Format("{0:###,###,###,##0}", CDec(J0035.Text))
         End If
         J0036.Text = StrConv(J0036.Text, VbStrConv.Narrow)
-        If IsNumeric(J0036.Text) = False Then
+        If Decimal.TryParse(J0036.Text, Nothing) = False Then
             J0036.Text = 0
             If Check_f = False Then
                 Check_f = True
@@ -127,7 +127,7 @@ Partial Public Class J07026画
             J0036.Text = String.Format("{0:###,###,###,##0}", CDec(J0036.Text))
         End If
         J0037.Text = StrConv(J0037.Text, VbStrConv.Narrow)
-        If IsNumeric(J0037.Text) = False Then
+        If Decimal.TryParse(J0037.Text, Nothing) = False Then
             J0037.Text = 0
             If Check_f = False Then
                 Check_f = True
@@ -137,7 +137,7 @@ Partial Public Class J07026画
             J0037.Text = String.Format("{0:###,###,###,##0}", CDec(J0037.Text))
         End If
         J0051.Text = StrConv(J0051.Text, VbStrConv.Narrow)
-        If IsNumeric(J0051.Text) = False Then
+        If Decimal.TryParse(J0051.Text, Nothing) = False Then
             J0051.Text = 0
             If Check_f = False Then
                 Check_f = True
@@ -147,7 +147,7 @@ Partial Public Class J07026画
             J0051.Text = String.Format("{0:###,###,###,##0}", CDec(J0051.Text))
         End If
         J0052.Text = StrConv(J0052.Text, VbStrConv.Narrow)
-        If IsNumeric(J0052.Text) = False Then
+        If Decimal.TryParse(J0052.Text, Nothing) = False Then
             J0052.Text = 0
             If Check_f = False Then
                 Check_f = True
@@ -157,7 +157,7 @@ Partial Public Class J07026画
             J0052.Text = String.Format("{0:###,###,###,##0}", CDec(J0052.Text))
         End If
         J0055.Text = StrConv(J0055.Text, VbStrConv.Narrow)
-        If IsNumeric(J0055.Text) = False Then
+        If Decimal.TryParse(J0055.Text, Nothing) = False Then
             J0055.Text = 0
             If Check_f = False Then
                 Check_f = True
@@ -167,7 +167,7 @@ Partial Public Class J07026画
             J0055.Text = String.Format("{0:###,###,###,##0}", CDec(J0055.Text))
         End If
         J0056.Text = StrConv(J0056.Text, VbStrConv.Narrow)
-        If IsNumeric(J0056.Text) = False Then
+        If Decimal.TryParse(J0056.Text, Nothing) = False Then
             J0056.Text = 0
             If Check_f = False Then
                 Check_f = True
@@ -177,7 +177,7 @@ Partial Public Class J07026画
             J0056.Text = String.Format("{0:###,###,###,##0}", CDec(J0056.Text))
         End If
         J0057.Text = StrConv(J0057.Text, VbStrConv.Narrow)
-        If IsNumeric(J0057.Text) = False Then
+        If Decimal.TryParse(J0057.Text, Nothing) = False Then
             J0057.Text = 0
             If Check_f = False Then
                 Check_f = True
@@ -187,7 +187,7 @@ Partial Public Class J07026画
             J0057.Text = String.Format("{0:###,###,###,##0}", CDec(J0057.Text))
         End If
         J0071.Text = StrConv(J0071.Text, VbStrConv.Narrow)
-        If IsNumeric(J0071.Text) = False Then
+        If Decimal.TryParse(J0071.Text, Nothing) = False Then
             J0071.Text = 0
             If Check_f = False Then
                 Check_f = True
@@ -197,7 +197,7 @@ Partial Public Class J07026画
             J0071.Text = String.Format("{0:###,###,###,##0}", CDec(J0071.Text))
         End If
         J0072.Text = StrConv(J0072.Text, VbStrConv.Narrow)
-        If IsNumeric(J0072.Text) = False Then
+        If Decimal.TryParse(J0072.Text, Nothing) = False Then
             J0072.Text = 0
             If Check_f = False Then
                 Check_f = True
@@ -207,7 +207,7 @@ Partial Public Class J07026画
             J0072.Text = String.Format("{0:###,###,###,##0}", CDec(J0072.Text))
         End If
         J0075.Text = StrConv(J0075.Text, VbStrConv.Narrow)
-        If IsNumeric(J0075.Text) = False Then
+        If Decimal.TryParse(J0075.Text, Nothing) = False Then
             J0075.Text = 0
             If Check_f = False Then
                 Check_f = True
@@ -217,7 +217,7 @@ Partial Public Class J07026画
             J0075.Text = String.Format("{0:###,###,###,##0}", CDec(J0075.Text))
         End If
         J0076.Text = StrConv(J0076.Text, VbStrConv.Narrow)
-        If IsNumeric(J0076.Text) = False Then
+        If Decimal.TryParse(J0076.Text, Nothing) = False Then
             J0076.Text = 0
             If Check_f = False Then
                 Check_f = True
@@ -227,7 +227,7 @@ Partial Public Class J07026画
             J0076.Text = String.Format("{0:###,###,###,##0}", CDec(J0076.Text))
         End If
         J0091.Text = StrConv(J0091.Text, VbStrConv.Narrow)
-        If IsNumeric(J0091.Text) = False Then
+        If Decimal.TryParse(J0091.Text, Nothing) = False Then
             J0091.Text = 0
             If Check_f = False Then
                 Check_f = True
@@ -237,7 +237,7 @@ Partial Public Class J07026画
             J0091.Text = String.Format("{0:###,###,###,##0}", CDec(J0091.Text))
         End If
         J0092.Text = StrConv(J0092.Text, VbStrConv.Narrow)
-        If IsNumeric(J0092.Text) = False Then
+        If Decimal.TryParse(J0092.Text, Nothing) = False Then
             J0092.Text = 0
             If Check_f = False Then
                 Check_f = True
@@ -247,7 +247,7 @@ Partial Public Class J07026画
             J0092.Text = String.Format("{0:###,###,###,##0}", CDec(J0092.Text))
         End If
         J0095.Text = StrConv(J0095.Text, VbStrConv.Narrow)
-        If IsNumeric(J0095.Text) = False Then
+        If Decimal.TryParse(J0095.Text, Nothing) = False Then
             J0095.Text = 0
             If Check_f = False Then
                 Check_f = True
@@ -257,7 +257,7 @@ Partial Public Class J07026画
             J0095.Text = String.Format("{0:###,###,###,##0}", CDec(J0095.Text))
         End If
         J0096.Text = StrConv(J0096.Text, VbStrConv.Narrow)
-        If IsNumeric(J0096.Text) = False Then
+        If Decimal.TryParse(J0096.Text, Nothing) = False Then
             J0096.Text = 0
             If Check_f = False Then
                 Check_f = True
@@ -267,7 +267,7 @@ Partial Public Class J07026画
             J0096.Text = String.Format("{0:###,###,###,##0}", CDec(J0096.Text))
         End If
         J0111.Text = StrConv(J0111.Text, VbStrConv.Narrow)
-        If IsNumeric(J0111.Text) = False Then
+        If Decimal.TryParse(J0111.Text, Nothing) = False Then
             J0111.Text = 0
             If Check_f = False Then
                 Check_f = True
@@ -277,7 +277,7 @@ Partial Public Class J07026画
             J0111.Text = String.Format("{0:###,###,###,##0}", CDec(J0111.Text))
         End If
         J0112.Text = StrConv(J0112.Text, VbStrConv.Narrow)
-        If IsNumeric(J0112.Text) = False Then
+        If Decimal.TryParse(J0112.Text, Nothing) = False Then
             J0112.Text = 0
             If Check_f = False Then
                 Check_f = True
@@ -287,7 +287,7 @@ Partial Public Class J07026画
             J0112.Text = String.Format("{0:###,###,###,##0}", CDec(J0112.Text))
         End If
         J0115.Text = StrConv(J0115.Text, VbStrConv.Narrow)
-        If IsNumeric(J0115.Text) = False Then
+        If Decimal.TryParse(J0115.Text, Nothing) = False Then
             J0115.Text = 0
             If Check_f = False Then
                 Check_f = True
@@ -297,7 +297,7 @@ Partial Public Class J07026画
             J0115.Text = String.Format("{0:###,###,###,##0}", CDec(J0115.Text))
         End If
         J0116.Text = StrConv(J0116.Text, VbStrConv.Narrow)
-        If IsNumeric(J0116.Text) = False Then
+        If Decimal.TryParse(J0116.Text, Nothing) = False Then
             J0116.Text = 0
             If Check_f = False Then
                 Check_f = True
@@ -307,7 +307,7 @@ Partial Public Class J07026画
             J0116.Text = String.Format("{0:###,###,###,##0}", CDec(J0116.Text))
         End If
         J0131.Text = StrConv(J0131.Text, VbStrConv.Narrow)
-        If IsNumeric(J0131.Text) = False Then
+        If Decimal.TryParse(J0131.Text, Nothing) = False Then
             J0131.Text = 0
             If Check_f = False Then
                 Check_f = True
@@ -317,7 +317,7 @@ Partial Public Class J07026画
             J0131.Text = String.Format("{0:###,###,###,##0}", CDec(J0131.Text))
         End If
         J0132.Text = StrConv(J0132.Text, VbStrConv.Narrow)
-        If IsNumeric(J0132.Text) = False Then
+        If Decimal.TryParse(J0132.Text, Nothing) = False Then
             J0132.Text = 0
             If Check_f = False Then
                 Check_f = True
@@ -327,7 +327,7 @@ Partial Public Class J07026画
             J0132.Text = String.Format("{0:###,###,###,##0}", CDec(J0132.Text))
         End If
         J0135.Text = StrConv(J0135.Text, VbStrConv.Narrow)
-        If IsNumeric(J0135.Text) = False Then
+        If Decimal.TryParse(J0135.Text, Nothing) = False Then
             J0135.Text = 0
             If Check_f = False Then
                 Check_f = True
@@ -337,7 +337,7 @@ Partial Public Class J07026画
             J0135.Text = String.Format("{0:###,###,###,##0}", CDec(J0135.Text))
         End If
         J0136.Text = StrConv(J0136.Text, VbStrConv.Narrow)
-        If IsNumeric(J0136.Text) = False Then
+        If Decimal.TryParse(J0136.Text, Nothing) = False Then
             J0136.Text = 0
             If Check_f = False Then
                 Check_f = True
@@ -347,7 +347,7 @@ Partial Public Class J07026画
             J0136.Text = String.Format("{0:###,###,###,##0}", CDec(J0136.Text))
         End If
         J0137.Text = StrConv(J0137.Text, VbStrConv.Narrow)
-        If IsNumeric(J0137.Text) = False Then
+        If Decimal.TryParse(J0137.Text, Nothing) = False Then
             J0137.Text = 0
             If Check_f = False Then
                 Check_f = True
@@ -357,7 +357,7 @@ Partial Public Class J07026画
             J0137.Text = String.Format("{0:###,###,###,##0}", CDec(J0137.Text))
         End If
         J0141.Text = StrConv(J0141.Text, VbStrConv.Narrow)
-        If IsNumeric(J0141.Text) = False Then
+        If Decimal.TryParse(J0141.Text, Nothing) = False Then
             J0141.Text = 0
             If Check_f = False Then
                 Check_f = True
@@ -367,7 +367,7 @@ Partial Public Class J07026画
             J0141.Text = String.Format("{0:###,###,###,##0}", CDec(J0141.Text))
         End If
         J0142.Text = StrConv(J0142.Text, VbStrConv.Narrow)
-        If IsNumeric(J0142.Text) = False Then
+        If Decimal.TryParse(J0142.Text, Nothing) = False Then
             J0142.Text = 0
             If Check_f = False Then
                 Check_f = True
@@ -377,7 +377,7 @@ Partial Public Class J07026画
             J0142.Text = String.Format("{0:###,###,###,##0}", CDec(J0142.Text))
         End If
         J0145.Text = StrConv(J0145.Text, VbStrConv.Narrow)
-        If IsNumeric(J0145.Text) = False Then
+        If Decimal.TryParse(J0145.Text, Nothing) = False Then
             J0145.Text = 0
             If Check_f = False Then
                 Check_f = True
@@ -387,7 +387,7 @@ Partial Public Class J07026画
             J0145.Text = String.Format("{0:###,###,###,##0}", CDec(J0145.Text))
         End If
         J0146.Text = StrConv(J0146.Text, VbStrConv.Narrow)
-        If IsNumeric(J0146.Text) = False Then
+        If Decimal.TryParse(J0146.Text, Nothing) = False Then
             J0146.Text = 0
             If Check_f = False Then
                 Check_f = True
@@ -397,7 +397,7 @@ Partial Public Class J07026画
             J0146.Text = String.Format("{0:###,###,###,##0}", CDec(J0146.Text))
         End If
         J0147.Text = StrConv(J0147.Text, VbStrConv.Narrow)
-        If IsNumeric(J0147.Text) = False Then
+        If Decimal.TryParse(J0147.Text, Nothing) = False Then
             J0147.Text = 0
             If Check_f = False Then
                 Check_f = True
@@ -407,7 +407,7 @@ Partial Public Class J07026画
             J0147.Text = String.Format("{0:###,###,###,##0}", CDec(J0147.Text))
         End If
         J0161.Text = StrConv(J0161.Text, VbStrConv.Narrow)
-        If IsNumeric(J0161.Text) = False Then
+        If Decimal.TryParse(J0161.Text, Nothing) = False Then
             J0161.Text = 0
             If Check_f = False Then
                 Check_f = True
@@ -417,7 +417,7 @@ Partial Public Class J07026画
             J0161.Text = String.Format("{0:###,###,###,##0}", CDec(J0161.Text))
         End If
         J0162.Text = StrConv(J0162.Text, VbStrConv.Narrow)
-        If IsNumeric(J0162.Text) = False Then
+        If Decimal.TryParse(J0162.Text, Nothing) = False Then
             J0162.Text = 0
             If Check_f = False Then
                 Check_f = True
@@ -427,7 +427,7 @@ Partial Public Class J07026画
             J0162.Text = String.Format("{0:###,###,###,##0}", CDec(J0162.Text))
         End If
         J0165.Text = StrConv(J0165.Text, VbStrConv.Narrow)
-        If IsNumeric(J0165.Text) = False Then
+        If Decimal.TryParse(J0165.Text, Nothing) = False Then
             J0165.Text = 0
             If Check_f = False Then
                 Check_f = True
@@ -437,7 +437,7 @@ Partial Public Class J07026画
             J0165.Text = String.Format("{0:###,###,###,##0}", CDec(J0165.Text))
         End If
         J0166.Text = StrConv(J0166.Text, VbStrConv.Narrow)
-        If IsNumeric(J0166.Text) = False Then
+        If Decimal.TryParse(J0166.Text, Nothing) = False Then
             J0166.Text = 0
             If Check_f = False Then
                 Check_f = True
@@ -447,7 +447,7 @@ Partial Public Class J07026画
             J0166.Text = String.Format("{0:###,###,###,##0}", CDec(J0166.Text))
         End If
         J0167.Text = StrConv(J0167.Text, VbStrConv.Narrow)
-        If IsNumeric(J0167.Text) = False Then
+        If Decimal.TryParse(J0167.Text, Nothing) = False Then
             J0167.Text = 0
             If Check_f = False Then
                 Check_f = True
@@ -457,7 +457,7 @@ Partial Public Class J07026画
             J0167.Text = String.Format("{0:###,###,###,##0}", CDec(J0167.Text))
         End If
         J0171.Text = StrConv(J0171.Text, VbStrConv.Narrow)
-        If IsNumeric(J0171.Text) = False Then
+        If Decimal.TryParse(J0171.Text, Nothing) = False Then
             J0171.Text = 0
             If Check_f = False Then
                 Check_f = True
@@ -467,7 +467,7 @@ Partial Public Class J07026画
             J0171.Text = String.Format("{0:###,###,###,##0}", CDec(J0171.Text))
         End If
         J0172.Text = StrConv(J0172.Text, VbStrConv.Narrow)
-        If IsNumeric(J0172.Text) = False Then
+        If Decimal.TryParse(J0172.Text, Nothing) = False Then
             J0172.Text = 0
             If Check_f = False Then
                 Check_f = True
@@ -477,7 +477,7 @@ Partial Public Class J07026画
             J0172.Text = String.Format("{0:###,###,###,##0}", CDec(J0172.Text))
         End If
         J0175.Text = StrConv(J0175.Text, VbStrConv.Narrow)
-        If IsNumeric(J0175.Text) = False Then
+        If Decimal.TryParse(J0175.Text, Nothing) = False Then
             J0175.Text = 0
             If Check_f = False Then
                 Check_f = True
@@ -487,7 +487,7 @@ Partial Public Class J07026画
             J0175.Text = String.Format("{0:###,###,###,##0}", CDec(J0175.Text))
         End If
         J0176.Text = StrConv(J0176.Text, VbStrConv.Narrow)
-        If IsNumeric(J0176.Text) = False Then
+        If Decimal.TryParse(J0176.Text, Nothing) = False Then
             J0176.Text = 0
             If Check_f = False Then
                 Check_f = True
@@ -497,7 +497,7 @@ Partial Public Class J07026画
             J0176.Text = String.Format("{0:###,###,###,##0}", CDec(J0176.Text))
         End If
         J0177.Text = StrConv(J0177.Text, VbStrConv.Narrow)
-        If IsNumeric(J0177.Text) = False Then
+        If Decimal.TryParse(J0177.Text, Nothing) = False Then
             J0177.Text = 0
             If Check_f = False Then
                 Check_f = True

@@ -20,15 +20,15 @@ Partial Public Class J070311F画
         ' end never runs on Nothing.
         Dim tb_focus As TextBox = Nothing
 
-        ' Narrowing runs before IsNumeric and its result is written back to the box. Full-width
+        ' Narrowing runs before Decimal.TryParse and its result is written back to the box. Full-width
         ' digits, signs and separators are therefore tested and kept in half-width form. Boxes are
         ' taken in the order 1101, 1201, 1401, 1501, 1601, then the same prefixes with 02, and so
         ' on. That order decides which box gets the focus when several fail.
         J001101.Text = StrConv(J001101.Text, VbStrConv.Narrow)       '全角->半角
-        ' IsNumeric is False for an empty or all-blank box. Leaving a box blank therefore counts
+        ' Decimal.TryParse is False for an empty or all-blank box. Leaving a box blank therefore counts
         ' as an error: the box is set to 0 and the warning is shown, just as for text such as
         ' "abc".
-        If IsNumeric(J001101.Text) = False Then
+        If Decimal.TryParse(J001101.Text, Nothing) = False Then
             ' The Integer 0 becomes the text "0" by implicit conversion, which compiles only with
             ' Option Strict Off. The reset value is not formatted, but zero through the pattern
             ' below would also read "0", so the display is the same either way.
@@ -51,7 +51,7 @@ Partial Public Class J070311F画
         End If
 
         J001201.Text = StrConv(J001201.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001201.Text) = False Then
+        If Decimal.TryParse(J001201.Text, Nothing) = False Then
             J001201.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -62,7 +62,7 @@ Partial Public Class J070311F画
         End If
 
         J001401.Text = StrConv(J001401.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001401.Text) = False Then
+        If Decimal.TryParse(J001401.Text, Nothing) = False Then
             J001401.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -73,7 +73,7 @@ Partial Public Class J070311F画
         End If
 
         J001501.Text = StrConv(J001501.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001501.Text) = False Then
+        If Decimal.TryParse(J001501.Text, Nothing) = False Then
             J001501.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -84,7 +84,7 @@ Partial Public Class J070311F画
         End If
 
         J001601.Text = StrConv(J001601.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001601.Text) = False Then
+        If Decimal.TryParse(J001601.Text, Nothing) = False Then
             J001601.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -97,7 +97,7 @@ Partial Public Class J070311F画
         ' The same five prefixes now repeat with suffix 02. The suffix keeps rising block by
         ' block, and each block follows the steps described for the first box.
         J001102.Text = StrConv(J001102.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001102.Text) = False Then
+        If Decimal.TryParse(J001102.Text, Nothing) = False Then
             J001102.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -108,7 +108,7 @@ Partial Public Class J070311F画
         End If
 
         J001202.Text = StrConv(J001202.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001202.Text) = False Then
+        If Decimal.TryParse(J001202.Text, Nothing) = False Then
             J001202.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -119,7 +119,7 @@ Partial Public Class J070311F画
         End If
 
         J001402.Text = StrConv(J001402.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001402.Text) = False Then
+        If Decimal.TryParse(J001402.Text, Nothing) = False Then
             J001402.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -130,7 +130,7 @@ Partial Public Class J070311F画
         End If
 
         J001502.Text = StrConv(J001502.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001502.Text) = False Then
+        If Decimal.TryParse(J001502.Text, Nothing) = False Then
             J001502.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -141,7 +141,7 @@ Partial Public Class J070311F画
         End If
 
         J001602.Text = StrConv(J001602.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001602.Text) = False Then
+        If Decimal.TryParse(J001602.Text, Nothing) = False Then
             J001602.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -152,7 +152,7 @@ Partial Public Class J070311F画
         End If
 
         J001103.Text = StrConv(J001103.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001103.Text) = False Then
+        If Decimal.TryParse(J001103.Text, Nothing) = False Then
             J001103.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -163,7 +163,7 @@ Partial Public Class J070311F画
         End If
 
         J001203.Text = StrConv(J001203.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001203.Text) = False Then
+        If Decimal.TryParse(J001203.Text, Nothing) = False Then
             J001203.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -174,7 +174,7 @@ Partial Public Class J070311F画
         End If
 
         J001403.Text = StrConv(J001403.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001403.Text) = False Then
+        If Decimal.TryParse(J001403.Text, Nothing) = False Then
             J001403.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -185,7 +185,7 @@ Partial Public Class J070311F画
         End If
 
         J001503.Text = StrConv(J001503.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001503.Text) = False Then
+        If Decimal.TryParse(J001503.Text, Nothing) = False Then
             J001503.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -196,7 +196,7 @@ Partial Public Class J070311F画
         End If
 
         J001603.Text = StrConv(J001603.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001603.Text) = False Then
+        If Decimal.TryParse(J001603.Text, Nothing) = False Then
             J001603.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -207,7 +207,7 @@ Partial Public Class J070311F画
         End If
 
         J001104.Text = StrConv(J001104.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001104.Text) = False Then
+        If Decimal.TryParse(J001104.Text, Nothing) = False Then
             J001104.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -218,7 +218,7 @@ Partial Public Class J070311F画
         End If
 
         J001204.Text = StrConv(J001204.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001204.Text) = False Then
+        If Decimal.TryParse(J001204.Text, Nothing) = False Then
             J001204.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -229,7 +229,7 @@ Partial Public Class J070311F画
         End If
 
         J001404.Text = StrConv(J001404.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001404.Text) = False Then
+        If Decimal.TryParse(J001404.Text, Nothing) = False Then
             J001404.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -240,7 +240,7 @@ Partial Public Class J070311F画
         End If
 
         J001504.Text = StrConv(J001504.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001504.Text) = False Then
+        If Decimal.TryParse(J001504.Text, Nothing) = False Then
             J001504.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -251,7 +251,7 @@ Partial Public Class J070311F画
         End If
 
         J001604.Text = StrConv(J001604.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001604.Text) = False Then
+        If Decimal.TryParse(J001604.Text, Nothing) = False Then
             J001604.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -262,7 +262,7 @@ Partial Public Class J070311F画
         End If
 
         J001105.Text = StrConv(J001105.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001105.Text) = False Then
+        If Decimal.TryParse(J001105.Text, Nothing) = False Then
             J001105.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -273,7 +273,7 @@ Partial Public Class J070311F画
         End If
 
         J001205.Text = StrConv(J001205.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001205.Text) = False Then
+        If Decimal.TryParse(J001205.Text, Nothing) = False Then
             J001205.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -284,7 +284,7 @@ Partial Public Class J070311F画
         End If
 
         J001405.Text = StrConv(J001405.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001405.Text) = False Then
+        If Decimal.TryParse(J001405.Text, Nothing) = False Then
             J001405.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -295,7 +295,7 @@ Partial Public Class J070311F画
         End If
 
         J001505.Text = StrConv(J001505.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001505.Text) = False Then
+        If Decimal.TryParse(J001505.Text, Nothing) = False Then
             J001505.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -306,7 +306,7 @@ Partial Public Class J070311F画
         End If
 
         J001605.Text = StrConv(J001605.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001605.Text) = False Then
+        If Decimal.TryParse(J001605.Text, Nothing) = False Then
             J001605.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -317,7 +317,7 @@ Partial Public Class J070311F画
         End If
 
         J001106.Text = StrConv(J001106.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001106.Text) = False Then
+        If Decimal.TryParse(J001106.Text, Nothing) = False Then
             J001106.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -328,7 +328,7 @@ Partial Public Class J070311F画
         End If
 
         J001206.Text = StrConv(J001206.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001206.Text) = False Then
+        If Decimal.TryParse(J001206.Text, Nothing) = False Then
             J001206.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -339,7 +339,7 @@ Partial Public Class J070311F画
         End If
 
         J001406.Text = StrConv(J001406.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001406.Text) = False Then
+        If Decimal.TryParse(J001406.Text, Nothing) = False Then
             J001406.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -350,7 +350,7 @@ Partial Public Class J070311F画
         End If
 
         J001506.Text = StrConv(J001506.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001506.Text) = False Then
+        If Decimal.TryParse(J001506.Text, Nothing) = False Then
             J001506.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -361,7 +361,7 @@ Partial Public Class J070311F画
         End If
 
         J001606.Text = StrConv(J001606.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001606.Text) = False Then
+        If Decimal.TryParse(J001606.Text, Nothing) = False Then
             J001606.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -372,7 +372,7 @@ Partial Public Class J070311F画
         End If
 
         J001107.Text = StrConv(J001107.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001107.Text) = False Then
+        If Decimal.TryParse(J001107.Text, Nothing) = False Then
             J001107.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -383,7 +383,7 @@ Partial Public Class J070311F画
         End If
 
         J001207.Text = StrConv(J001207.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001207.Text) = False Then
+        If Decimal.TryParse(J001207.Text, Nothing) = False Then
             J001207.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -394,7 +394,7 @@ Partial Public Class J070311F画
         End If
 
         J001407.Text = StrConv(J001407.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001407.Text) = False Then
+        If Decimal.TryParse(J001407.Text, Nothing) = False Then
             J001407.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -405,7 +405,7 @@ Partial Public Class J070311F画
         End If
 
         J001507.Text = StrConv(J001507.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001507.Text) = False Then
+        If Decimal.TryParse(J001507.Text, Nothing) = False Then
             J001507.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -416,7 +416,7 @@ Partial Public Class J070311F画
         End If
 
         J001607.Text = StrConv(J001607.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001607.Text) = False Then
+        If Decimal.TryParse(J001607.Text, Nothing) = False Then
             J001607.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -427,7 +427,7 @@ Partial Public Class J070311F画
         End If
 
         J001108.Text = StrConv(J001108.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001108.Text) = False Then
+        If Decimal.TryParse(J001108.Text, Nothing) = False Then
             J001108.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -438,7 +438,7 @@ Partial Public Class J070311F画
         End If
 
         J001208.Text = StrConv(J001208.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001208.Text) = False Then
+        If Decimal.TryParse(J001208.Text, Nothing) = False Then
             J001208.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -449,7 +449,7 @@ Partial Public Class J070311F画
         End If
 
         J001408.Text = StrConv(J001408.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001408.Text) = False Then
+        If Decimal.TryParse(J001408.Text, Nothing) = False Then
             J001408.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -460,7 +460,7 @@ Partial Public Class J070311F画
         End If
 
         J001508.Text = StrConv(J001508.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001508.Text) = False Then
+        If Decimal.TryParse(J001508.Text, Nothing) = False Then
             J001508.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -471,7 +471,7 @@ Partial Public Class J070311F画
         End If
 
         J001608.Text = StrConv(J001608.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001608.Text) = False Then
+        If Decimal.TryParse(J001608.Text, Nothing) = False Then
             J001608.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -482,7 +482,7 @@ Partial Public Class J070311F画
         End If
 
         J001109.Text = StrConv(J001109.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001109.Text) = False Then
+        If Decimal.TryParse(J001109.Text, Nothing) = False Then
             J001109.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -493,7 +493,7 @@ Partial Public Class J070311F画
         End If
 
         J001209.Text = StrConv(J001209.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001209.Text) = False Then
+        If Decimal.TryParse(J001209.Text, Nothing) = False Then
             J001209.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -504,7 +504,7 @@ Partial Public Class J070311F画
         End If
 
         J001409.Text = StrConv(J001409.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001409.Text) = False Then
+        If Decimal.TryParse(J001409.Text, Nothing) = False Then
             J001409.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -515,7 +515,7 @@ Partial Public Class J070311F画
         End If
 
         J001509.Text = StrConv(J001509.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001509.Text) = False Then
+        If Decimal.TryParse(J001509.Text, Nothing) = False Then
             J001509.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -526,7 +526,7 @@ Partial Public Class J070311F画
         End If
 
         J001609.Text = StrConv(J001609.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001609.Text) = False Then
+        If Decimal.TryParse(J001609.Text, Nothing) = False Then
             J001609.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -537,7 +537,7 @@ Partial Public Class J070311F画
         End If
 
         J001110.Text = StrConv(J001110.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001110.Text) = False Then
+        If Decimal.TryParse(J001110.Text, Nothing) = False Then
             J001110.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -548,7 +548,7 @@ Partial Public Class J070311F画
         End If
 
         J001210.Text = StrConv(J001210.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001210.Text) = False Then
+        If Decimal.TryParse(J001210.Text, Nothing) = False Then
             J001210.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -559,7 +559,7 @@ Partial Public Class J070311F画
         End If
 
         J001410.Text = StrConv(J001410.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001410.Text) = False Then
+        If Decimal.TryParse(J001410.Text, Nothing) = False Then
             J001410.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -570,7 +570,7 @@ Partial Public Class J070311F画
         End If
 
         J001510.Text = StrConv(J001510.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001510.Text) = False Then
+        If Decimal.TryParse(J001510.Text, Nothing) = False Then
             J001510.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -581,7 +581,7 @@ Partial Public Class J070311F画
         End If
 
         J001610.Text = StrConv(J001610.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001610.Text) = False Then
+        If Decimal.TryParse(J001610.Text, Nothing) = False Then
             J001610.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -592,7 +592,7 @@ Partial Public Class J070311F画
         End If
 
         J001111.Text = StrConv(J001111.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001111.Text) = False Then
+        If Decimal.TryParse(J001111.Text, Nothing) = False Then
             J001111.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -603,7 +603,7 @@ Partial Public Class J070311F画
         End If
 
         J001211.Text = StrConv(J001211.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001211.Text) = False Then
+        If Decimal.TryParse(J001211.Text, Nothing) = False Then
             J001211.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -614,7 +614,7 @@ Partial Public Class J070311F画
         End If
 
         J001411.Text = StrConv(J001411.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001411.Text) = False Then
+        If Decimal.TryParse(J001411.Text, Nothing) = False Then
             J001411.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -625,7 +625,7 @@ Partial Public Class J070311F画
         End If
 
         J001511.Text = StrConv(J001511.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001511.Text) = False Then
+        If Decimal.TryParse(J001511.Text, Nothing) = False Then
             J001511.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -636,7 +636,7 @@ Partial Public Class J070311F画
         End If
 
         J001611.Text = StrConv(J001611.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001611.Text) = False Then
+        If Decimal.TryParse(J001611.Text, Nothing) = False Then
             J001611.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -647,7 +647,7 @@ Partial Public Class J070311F画
         End If
 
         J001112.Text = StrConv(J001112.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001112.Text) = False Then
+        If Decimal.TryParse(J001112.Text, Nothing) = False Then
             J001112.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -658,7 +658,7 @@ Partial Public Class J070311F画
         End If
 
         J001212.Text = StrConv(J001212.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001212.Text) = False Then
+        If Decimal.TryParse(J001212.Text, Nothing) = False Then
             J001212.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -669,7 +669,7 @@ Partial Public Class J070311F画
         End If
 
         J001412.Text = StrConv(J001412.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001412.Text) = False Then
+        If Decimal.TryParse(J001412.Text, Nothing) = False Then
             J001412.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -680,7 +680,7 @@ Partial Public Class J070311F画
         End If
 
         J001512.Text = StrConv(J001512.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001512.Text) = False Then
+        If Decimal.TryParse(J001512.Text, Nothing) = False Then
             J001512.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -691,7 +691,7 @@ Partial Public Class J070311F画
         End If
 
         J001612.Text = StrConv(J001612.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001612.Text) = False Then
+        If Decimal.TryParse(J001612.Text, Nothing) = False Then
             J001612.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -702,7 +702,7 @@ Partial Public Class J070311F画
         End If
 
         J001113.Text = StrConv(J001113.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001113.Text) = False Then
+        If Decimal.TryParse(J001113.Text, Nothing) = False Then
             J001113.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -713,7 +713,7 @@ Partial Public Class J070311F画
         End If
 
         J001213.Text = StrConv(J001213.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001213.Text) = False Then
+        If Decimal.TryParse(J001213.Text, Nothing) = False Then
             J001213.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -724,7 +724,7 @@ Partial Public Class J070311F画
         End If
 
         J001413.Text = StrConv(J001413.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001413.Text) = False Then
+        If Decimal.TryParse(J001413.Text, Nothing) = False Then
             J001413.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -735,7 +735,7 @@ Partial Public Class J070311F画
         End If
 
         J001513.Text = StrConv(J001513.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001513.Text) = False Then
+        If Decimal.TryParse(J001513.Text, Nothing) = False Then
             J001513.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -746,7 +746,7 @@ Partial Public Class J070311F画
         End If
 
         J001613.Text = StrConv(J001613.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001613.Text) = False Then
+        If Decimal.TryParse(J001613.Text, Nothing) = False Then
             J001613.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -757,7 +757,7 @@ Partial Public Class J070311F画
         End If
 
         J001114.Text = StrConv(J001114.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001114.Text) = False Then
+        If Decimal.TryParse(J001114.Text, Nothing) = False Then
             J001114.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -768,7 +768,7 @@ Partial Public Class J070311F画
         End If
 
         J001214.Text = StrConv(J001214.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001214.Text) = False Then
+        If Decimal.TryParse(J001214.Text, Nothing) = False Then
             J001214.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -779,7 +779,7 @@ Partial Public Class J070311F画
         End If
 
         J001414.Text = StrConv(J001414.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001414.Text) = False Then
+        If Decimal.TryParse(J001414.Text, Nothing) = False Then
             J001414.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -790,7 +790,7 @@ Partial Public Class J070311F画
         End If
 
         J001514.Text = StrConv(J001514.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001514.Text) = False Then
+        If Decimal.TryParse(J001514.Text, Nothing) = False Then
             J001514.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -801,7 +801,7 @@ Partial Public Class J070311F画
         End If
 
         J001614.Text = StrConv(J001614.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001614.Text) = False Then
+        If Decimal.TryParse(J001614.Text, Nothing) = False Then
             J001614.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -812,7 +812,7 @@ Partial Public Class J070311F画
         End If
 
         J001115.Text = StrConv(J001115.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001115.Text) = False Then
+        If Decimal.TryParse(J001115.Text, Nothing) = False Then
             J001115.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -823,7 +823,7 @@ Partial Public Class J070311F画
         End If
 
         J001215.Text = StrConv(J001215.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001215.Text) = False Then
+        If Decimal.TryParse(J001215.Text, Nothing) = False Then
             J001215.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -834,7 +834,7 @@ Partial Public Class J070311F画
         End If
 
         J001415.Text = StrConv(J001415.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001415.Text) = False Then
+        If Decimal.TryParse(J001415.Text, Nothing) = False Then
             J001415.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -845,7 +845,7 @@ Partial Public Class J070311F画
         End If
 
         J001515.Text = StrConv(J001515.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001515.Text) = False Then
+        If Decimal.TryParse(J001515.Text, Nothing) = False Then
             J001515.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -856,7 +856,7 @@ Partial Public Class J070311F画
         End If
 
         J001615.Text = StrConv(J001615.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001615.Text) = False Then
+        If Decimal.TryParse(J001615.Text, Nothing) = False Then
             J001615.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -867,7 +867,7 @@ Partial Public Class J070311F画
         End If
 
         J001116.Text = StrConv(J001116.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001116.Text) = False Then
+        If Decimal.TryParse(J001116.Text, Nothing) = False Then
             J001116.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -878,7 +878,7 @@ Partial Public Class J070311F画
         End If
 
         J001216.Text = StrConv(J001216.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001216.Text) = False Then
+        If Decimal.TryParse(J001216.Text, Nothing) = False Then
             J001216.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -889,7 +889,7 @@ Partial Public Class J070311F画
         End If
 
         J001416.Text = StrConv(J001416.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001416.Text) = False Then
+        If Decimal.TryParse(J001416.Text, Nothing) = False Then
             J001416.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -900,7 +900,7 @@ Partial Public Class J070311F画
         End If
 
         J001516.Text = StrConv(J001516.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001516.Text) = False Then
+        If Decimal.TryParse(J001516.Text, Nothing) = False Then
             J001516.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -911,7 +911,7 @@ Partial Public Class J070311F画
         End If
 
         J001616.Text = StrConv(J001616.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001616.Text) = False Then
+        If Decimal.TryParse(J001616.Text, Nothing) = False Then
             J001616.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -922,7 +922,7 @@ Partial Public Class J070311F画
         End If
 
         J001117.Text = StrConv(J001117.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001117.Text) = False Then
+        If Decimal.TryParse(J001117.Text, Nothing) = False Then
             J001117.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -933,7 +933,7 @@ Partial Public Class J070311F画
         End If
 
         J001217.Text = StrConv(J001217.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001217.Text) = False Then
+        If Decimal.TryParse(J001217.Text, Nothing) = False Then
             J001217.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -944,7 +944,7 @@ Partial Public Class J070311F画
         End If
 
         J001417.Text = StrConv(J001417.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001417.Text) = False Then
+        If Decimal.TryParse(J001417.Text, Nothing) = False Then
             J001417.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -955,7 +955,7 @@ Partial Public Class J070311F画
         End If
 
         J001517.Text = StrConv(J001517.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001517.Text) = False Then
+        If Decimal.TryParse(J001517.Text, Nothing) = False Then
             J001517.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -966,7 +966,7 @@ Partial Public Class J070311F画
         End If
 
         J001617.Text = StrConv(J001617.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001617.Text) = False Then
+        If Decimal.TryParse(J001617.Text, Nothing) = False Then
             J001617.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -977,7 +977,7 @@ Partial Public Class J070311F画
         End If
 
         J001118.Text = StrConv(J001118.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001118.Text) = False Then
+        If Decimal.TryParse(J001118.Text, Nothing) = False Then
             J001118.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -988,7 +988,7 @@ Partial Public Class J070311F画
         End If
 
         J001218.Text = StrConv(J001218.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001218.Text) = False Then
+        If Decimal.TryParse(J001218.Text, Nothing) = False Then
             J001218.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -999,7 +999,7 @@ Partial Public Class J070311F画
         End If
 
         J001418.Text = StrConv(J001418.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001418.Text) = False Then
+        If Decimal.TryParse(J001418.Text, Nothing) = False Then
             J001418.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1010,7 +1010,7 @@ Partial Public Class J070311F画
         End If
 
         J001518.Text = StrConv(J001518.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001518.Text) = False Then
+        If Decimal.TryParse(J001518.Text, Nothing) = False Then
             J001518.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1021,7 +1021,7 @@ Partial Public Class J070311F画
         End If
 
         J001618.Text = StrConv(J001618.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001618.Text) = False Then
+        If Decimal.TryParse(J001618.Text, Nothing) = False Then
             J001618.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1034,7 +1034,7 @@ Partial Public Class J070311F画
         ' The 16 prefix ends at suffix 18. From suffix 19 on, each suffix has four boxes, 11, 12,
         ' 14 and 15, and the focus order follows only those.
         J001119.Text = StrConv(J001119.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001119.Text) = False Then
+        If Decimal.TryParse(J001119.Text, Nothing) = False Then
             J001119.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1045,7 +1045,7 @@ Partial Public Class J070311F画
         End If
 
         J001219.Text = StrConv(J001219.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001219.Text) = False Then
+        If Decimal.TryParse(J001219.Text, Nothing) = False Then
             J001219.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1056,7 +1056,7 @@ Partial Public Class J070311F画
         End If
 
         J001419.Text = StrConv(J001419.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001419.Text) = False Then
+        If Decimal.TryParse(J001419.Text, Nothing) = False Then
             J001419.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1067,7 +1067,7 @@ Partial Public Class J070311F画
         End If
 
         J001519.Text = StrConv(J001519.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001519.Text) = False Then
+        If Decimal.TryParse(J001519.Text, Nothing) = False Then
             J001519.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1078,7 +1078,7 @@ Partial Public Class J070311F画
         End If
 
         J001120.Text = StrConv(J001120.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001120.Text) = False Then
+        If Decimal.TryParse(J001120.Text, Nothing) = False Then
             J001120.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1089,7 +1089,7 @@ Partial Public Class J070311F画
         End If
 
         J001220.Text = StrConv(J001220.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001220.Text) = False Then
+        If Decimal.TryParse(J001220.Text, Nothing) = False Then
             J001220.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1100,7 +1100,7 @@ Partial Public Class J070311F画
         End If
 
         J001420.Text = StrConv(J001420.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001420.Text) = False Then
+        If Decimal.TryParse(J001420.Text, Nothing) = False Then
             J001420.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1111,7 +1111,7 @@ Partial Public Class J070311F画
         End If
 
         J001520.Text = StrConv(J001520.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001520.Text) = False Then
+        If Decimal.TryParse(J001520.Text, Nothing) = False Then
             J001520.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1122,7 +1122,7 @@ Partial Public Class J070311F画
         End If
 
         J001121.Text = StrConv(J001121.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001121.Text) = False Then
+        If Decimal.TryParse(J001121.Text, Nothing) = False Then
             J001121.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1133,7 +1133,7 @@ Partial Public Class J070311F画
         End If
 
         J001221.Text = StrConv(J001221.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001221.Text) = False Then
+        If Decimal.TryParse(J001221.Text, Nothing) = False Then
             J001221.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1144,7 +1144,7 @@ Partial Public Class J070311F画
         End If
 
         J001421.Text = StrConv(J001421.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001421.Text) = False Then
+        If Decimal.TryParse(J001421.Text, Nothing) = False Then
             J001421.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1155,7 +1155,7 @@ Partial Public Class J070311F画
         End If
 
         J001521.Text = StrConv(J001521.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001521.Text) = False Then
+        If Decimal.TryParse(J001521.Text, Nothing) = False Then
             J001521.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1166,7 +1166,7 @@ Partial Public Class J070311F画
         End If
 
         J001122.Text = StrConv(J001122.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001122.Text) = False Then
+        If Decimal.TryParse(J001122.Text, Nothing) = False Then
             J001122.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1177,7 +1177,7 @@ Partial Public Class J070311F画
         End If
 
         J001222.Text = StrConv(J001222.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001222.Text) = False Then
+        If Decimal.TryParse(J001222.Text, Nothing) = False Then
             J001222.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1188,7 +1188,7 @@ Partial Public Class J070311F画
         End If
 
         J001422.Text = StrConv(J001422.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001422.Text) = False Then
+        If Decimal.TryParse(J001422.Text, Nothing) = False Then
             J001422.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1199,7 +1199,7 @@ Partial Public Class J070311F画
         End If
 
         J001522.Text = StrConv(J001522.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001522.Text) = False Then
+        If Decimal.TryParse(J001522.Text, Nothing) = False Then
             J001522.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1210,7 +1210,7 @@ Partial Public Class J070311F画
         End If
 
         J001123.Text = StrConv(J001123.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001123.Text) = False Then
+        If Decimal.TryParse(J001123.Text, Nothing) = False Then
             J001123.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1221,7 +1221,7 @@ Partial Public Class J070311F画
         End If
 
         J001223.Text = StrConv(J001223.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001223.Text) = False Then
+        If Decimal.TryParse(J001223.Text, Nothing) = False Then
             J001223.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1232,7 +1232,7 @@ Partial Public Class J070311F画
         End If
 
         J001423.Text = StrConv(J001423.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001423.Text) = False Then
+        If Decimal.TryParse(J001423.Text, Nothing) = False Then
             J001423.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1243,7 +1243,7 @@ Partial Public Class J070311F画
         End If
 
         J001523.Text = StrConv(J001523.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001523.Text) = False Then
+        If Decimal.TryParse(J001523.Text, Nothing) = False Then
             J001523.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1254,7 +1254,7 @@ Partial Public Class J070311F画
         End If
 
         J001124.Text = StrConv(J001124.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001124.Text) = False Then
+        If Decimal.TryParse(J001124.Text, Nothing) = False Then
             J001124.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1265,7 +1265,7 @@ Partial Public Class J070311F画
         End If
 
         J001224.Text = StrConv(J001224.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001224.Text) = False Then
+        If Decimal.TryParse(J001224.Text, Nothing) = False Then
             J001224.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1276,7 +1276,7 @@ Partial Public Class J070311F画
         End If
 
         J001424.Text = StrConv(J001424.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001424.Text) = False Then
+        If Decimal.TryParse(J001424.Text, Nothing) = False Then
             J001424.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1287,7 +1287,7 @@ Partial Public Class J070311F画
         End If
 
         J001524.Text = StrConv(J001524.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001524.Text) = False Then
+        If Decimal.TryParse(J001524.Text, Nothing) = False Then
             J001524.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1298,7 +1298,7 @@ Partial Public Class J070311F画
         End If
 
         J001125.Text = StrConv(J001125.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001125.Text) = False Then
+        If Decimal.TryParse(J001125.Text, Nothing) = False Then
             J001125.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1309,7 +1309,7 @@ Partial Public Class J070311F画
         End If
 
         J001225.Text = StrConv(J001225.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001225.Text) = False Then
+        If Decimal.TryParse(J001225.Text, Nothing) = False Then
             J001225.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1320,7 +1320,7 @@ Partial Public Class J070311F画
         End If
 
         J001425.Text = StrConv(J001425.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001425.Text) = False Then
+        If Decimal.TryParse(J001425.Text, Nothing) = False Then
             J001425.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1331,7 +1331,7 @@ Partial Public Class J070311F画
         End If
 
         J001525.Text = StrConv(J001525.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001525.Text) = False Then
+        If Decimal.TryParse(J001525.Text, Nothing) = False Then
             J001525.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1342,7 +1342,7 @@ Partial Public Class J070311F画
         End If
 
         J001126.Text = StrConv(J001126.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001126.Text) = False Then
+        If Decimal.TryParse(J001126.Text, Nothing) = False Then
             J001126.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1353,7 +1353,7 @@ Partial Public Class J070311F画
         End If
 
         J001226.Text = StrConv(J001226.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001226.Text) = False Then
+        If Decimal.TryParse(J001226.Text, Nothing) = False Then
             J001226.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1364,7 +1364,7 @@ Partial Public Class J070311F画
         End If
 
         J001426.Text = StrConv(J001426.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001426.Text) = False Then
+        If Decimal.TryParse(J001426.Text, Nothing) = False Then
             J001426.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1375,7 +1375,7 @@ Partial Public Class J070311F画
         End If
 
         J001526.Text = StrConv(J001526.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001526.Text) = False Then
+        If Decimal.TryParse(J001526.Text, Nothing) = False Then
             J001526.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1386,7 +1386,7 @@ Partial Public Class J070311F画
         End If
 
         J001127.Text = StrConv(J001127.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001127.Text) = False Then
+        If Decimal.TryParse(J001127.Text, Nothing) = False Then
             J001127.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1397,7 +1397,7 @@ Partial Public Class J070311F画
         End If
 
         J001227.Text = StrConv(J001227.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001227.Text) = False Then
+        If Decimal.TryParse(J001227.Text, Nothing) = False Then
             J001227.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1408,7 +1408,7 @@ Partial Public Class J070311F画
         End If
 
         J001427.Text = StrConv(J001427.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001427.Text) = False Then
+        If Decimal.TryParse(J001427.Text, Nothing) = False Then
             J001427.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1419,7 +1419,7 @@ Partial Public Class J070311F画
         End If
 
         J001527.Text = StrConv(J001527.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001527.Text) = False Then
+        If Decimal.TryParse(J001527.Text, Nothing) = False Then
             J001527.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1430,7 +1430,7 @@ Partial Public Class J070311F画
         End If
 
         J001128.Text = StrConv(J001128.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001128.Text) = False Then
+        If Decimal.TryParse(J001128.Text, Nothing) = False Then
             J001128.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1441,7 +1441,7 @@ Partial Public Class J070311F画
         End If
 
         J001228.Text = StrConv(J001228.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001228.Text) = False Then
+        If Decimal.TryParse(J001228.Text, Nothing) = False Then
             J001228.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1452,7 +1452,7 @@ Partial Public Class J070311F画
         End If
 
         J001428.Text = StrConv(J001428.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001428.Text) = False Then
+        If Decimal.TryParse(J001428.Text, Nothing) = False Then
             J001428.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1463,7 +1463,7 @@ Partial Public Class J070311F画
         End If
 
         J001528.Text = StrConv(J001528.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001528.Text) = False Then
+        If Decimal.TryParse(J001528.Text, Nothing) = False Then
             J001528.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1474,7 +1474,7 @@ Partial Public Class J070311F画
         End If
 
         J001129.Text = StrConv(J001129.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001129.Text) = False Then
+        If Decimal.TryParse(J001129.Text, Nothing) = False Then
             J001129.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1485,7 +1485,7 @@ Partial Public Class J070311F画
         End If
 
         J001229.Text = StrConv(J001229.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001229.Text) = False Then
+        If Decimal.TryParse(J001229.Text, Nothing) = False Then
             J001229.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1496,7 +1496,7 @@ Partial Public Class J070311F画
         End If
 
         J001429.Text = StrConv(J001429.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001429.Text) = False Then
+        If Decimal.TryParse(J001429.Text, Nothing) = False Then
             J001429.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1507,7 +1507,7 @@ Partial Public Class J070311F画
         End If
 
         J001529.Text = StrConv(J001529.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001529.Text) = False Then
+        If Decimal.TryParse(J001529.Text, Nothing) = False Then
             J001529.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1518,7 +1518,7 @@ Partial Public Class J070311F画
         End If
 
         J001130.Text = StrConv(J001130.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001130.Text) = False Then
+        If Decimal.TryParse(J001130.Text, Nothing) = False Then
             J001130.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1529,7 +1529,7 @@ Partial Public Class J070311F画
         End If
 
         J001230.Text = StrConv(J001230.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001230.Text) = False Then
+        If Decimal.TryParse(J001230.Text, Nothing) = False Then
             J001230.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1540,7 +1540,7 @@ Partial Public Class J070311F画
         End If
 
         J001430.Text = StrConv(J001430.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001430.Text) = False Then
+        If Decimal.TryParse(J001430.Text, Nothing) = False Then
             J001430.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1551,7 +1551,7 @@ Partial Public Class J070311F画
         End If
 
         J001530.Text = StrConv(J001530.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001530.Text) = False Then
+        If Decimal.TryParse(J001530.Text, Nothing) = False Then
             J001530.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1562,7 +1562,7 @@ Partial Public Class J070311F画
         End If
 
         J001131.Text = StrConv(J001131.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001131.Text) = False Then
+        If Decimal.TryParse(J001131.Text, Nothing) = False Then
             J001131.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1573,7 +1573,7 @@ Partial Public Class J070311F画
         End If
 
         J001231.Text = StrConv(J001231.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001231.Text) = False Then
+        If Decimal.TryParse(J001231.Text, Nothing) = False Then
             J001231.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1584,7 +1584,7 @@ Partial Public Class J070311F画
         End If
 
         J001431.Text = StrConv(J001431.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001431.Text) = False Then
+        If Decimal.TryParse(J001431.Text, Nothing) = False Then
             J001431.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1595,7 +1595,7 @@ Partial Public Class J070311F画
         End If
 
         J001531.Text = StrConv(J001531.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001531.Text) = False Then
+        If Decimal.TryParse(J001531.Text, Nothing) = False Then
             J001531.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1606,7 +1606,7 @@ Partial Public Class J070311F画
         End If
 
         J001132.Text = StrConv(J001132.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001132.Text) = False Then
+        If Decimal.TryParse(J001132.Text, Nothing) = False Then
             J001132.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1617,7 +1617,7 @@ Partial Public Class J070311F画
         End If
 
         J001232.Text = StrConv(J001232.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001232.Text) = False Then
+        If Decimal.TryParse(J001232.Text, Nothing) = False Then
             J001232.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1628,7 +1628,7 @@ Partial Public Class J070311F画
         End If
 
         J001432.Text = StrConv(J001432.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001432.Text) = False Then
+        If Decimal.TryParse(J001432.Text, Nothing) = False Then
             J001432.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1639,7 +1639,7 @@ Partial Public Class J070311F画
         End If
 
         J001532.Text = StrConv(J001532.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001532.Text) = False Then
+        If Decimal.TryParse(J001532.Text, Nothing) = False Then
             J001532.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1650,7 +1650,7 @@ Partial Public Class J070311F画
         End If
 
         J001133.Text = StrConv(J001133.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001133.Text) = False Then
+        If Decimal.TryParse(J001133.Text, Nothing) = False Then
             J001133.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1661,7 +1661,7 @@ Partial Public Class J070311F画
         End If
 
         J001233.Text = StrConv(J001233.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001233.Text) = False Then
+        If Decimal.TryParse(J001233.Text, Nothing) = False Then
             J001233.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1672,7 +1672,7 @@ Partial Public Class J070311F画
         End If
 
         J001433.Text = StrConv(J001433.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001433.Text) = False Then
+        If Decimal.TryParse(J001433.Text, Nothing) = False Then
             J001433.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1683,7 +1683,7 @@ Partial Public Class J070311F画
         End If
 
         J001533.Text = StrConv(J001533.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001533.Text) = False Then
+        If Decimal.TryParse(J001533.Text, Nothing) = False Then
             J001533.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1694,7 +1694,7 @@ Partial Public Class J070311F画
         End If
 
         J001134.Text = StrConv(J001134.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001134.Text) = False Then
+        If Decimal.TryParse(J001134.Text, Nothing) = False Then
             J001134.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1705,7 +1705,7 @@ Partial Public Class J070311F画
         End If
 
         J001234.Text = StrConv(J001234.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001234.Text) = False Then
+        If Decimal.TryParse(J001234.Text, Nothing) = False Then
             J001234.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1716,7 +1716,7 @@ Partial Public Class J070311F画
         End If
 
         J001434.Text = StrConv(J001434.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001434.Text) = False Then
+        If Decimal.TryParse(J001434.Text, Nothing) = False Then
             J001434.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1727,7 +1727,7 @@ Partial Public Class J070311F画
         End If
 
         J001534.Text = StrConv(J001534.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001534.Text) = False Then
+        If Decimal.TryParse(J001534.Text, Nothing) = False Then
             J001534.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1738,7 +1738,7 @@ Partial Public Class J070311F画
         End If
 
         J001135.Text = StrConv(J001135.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001135.Text) = False Then
+        If Decimal.TryParse(J001135.Text, Nothing) = False Then
             J001135.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1749,7 +1749,7 @@ Partial Public Class J070311F画
         End If
 
         J001235.Text = StrConv(J001235.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001235.Text) = False Then
+        If Decimal.TryParse(J001235.Text, Nothing) = False Then
             J001235.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1760,7 +1760,7 @@ Partial Public Class J070311F画
         End If
 
         J001435.Text = StrConv(J001435.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001435.Text) = False Then
+        If Decimal.TryParse(J001435.Text, Nothing) = False Then
             J001435.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1771,7 +1771,7 @@ Partial Public Class J070311F画
         End If
 
         J001535.Text = StrConv(J001535.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001535.Text) = False Then
+        If Decimal.TryParse(J001535.Text, Nothing) = False Then
             J001535.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1782,7 +1782,7 @@ Partial Public Class J070311F画
         End If
 
         J001136.Text = StrConv(J001136.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001136.Text) = False Then
+        If Decimal.TryParse(J001136.Text, Nothing) = False Then
             J001136.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1793,7 +1793,7 @@ Partial Public Class J070311F画
         End If
 
         J001236.Text = StrConv(J001236.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001236.Text) = False Then
+        If Decimal.TryParse(J001236.Text, Nothing) = False Then
             J001236.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1804,7 +1804,7 @@ Partial Public Class J070311F画
         End If
 
         J001436.Text = StrConv(J001436.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001436.Text) = False Then
+        If Decimal.TryParse(J001436.Text, Nothing) = False Then
             J001436.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True
@@ -1815,7 +1815,7 @@ Partial Public Class J070311F画
         End If
 
         J001536.Text = StrConv(J001536.Text, VbStrConv.Narrow)       '全角->半角
-        If IsNumeric(J001536.Text) = False Then
+        If Decimal.TryParse(J001536.Text, Nothing) = False Then
             J001536.Text = 0
             If blnIsFocused = False Then
                 blnIsFocused = True

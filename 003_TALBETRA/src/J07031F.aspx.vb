@@ -27,9 +27,9 @@ Partial Public Class J07031F画
         J001101.Text = StrConv(J001101.Text, VbStrConv.Narrow)
         ' The text was narrowed and written back just above, so the box keeps the half-width form
         ' whether or not the check passes. Full-width input such as "１，２３４" becomes "1,234", which
-        ' IsNumeric accepts. A blank box fails here, because IsNumeric("") is False. An empty
+        ' Decimal.TryParse accepts. A blank box fails here, because Decimal.TryParse("") is False. An empty
         ' field is therefore reported and zeroed, not skipped.
-        If Not (IsNumeric(J001101.Text)) Then
+        If Not (Decimal.TryParse(J001101.Text, Nothing)) Then
             ' The invalid text is overwritten, so the page shows "0" and the user's entry is lost.
             ' The Integer 0 is converted to the string "0" for the Text property.
             J001101.Text = 0
@@ -43,7 +43,7 @@ Partial Public Class J07031F画
                 errposition = J001101
             End If
         Else
-            ' This line runs only when IsNumeric passed. The value is shown as a whole number with
+            ' This line runs only when Decimal.TryParse passed. The value is shown as a whole number with
             ' thousands separators. For example, "1234567" shows as "1,234,567", "1234.56" rounds
             ' to "1,235", and " 500 " shows as "500". The trailing 0 in the pattern makes a zero
             ' value print "0" rather than an empty string. Decimal.Parse accepts group separators,
@@ -56,7 +56,7 @@ Partial Public Class J07031F画
         ' Same steps as the block above, for the J0012 column of suffix 01. The method does not
         ' stop at the first failure: every field is narrowed and then either formatted or zeroed
         ' in one pass.
-        If Not (IsNumeric(J001201.Text)) Then
+        If Not (Decimal.TryParse(J001201.Text, Nothing)) Then
             J001201.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -71,7 +71,7 @@ Partial Public Class J07031F画
         J001401.Text = StrConv(J001401.Text, VbStrConv.Narrow)
         ' Same check for the J0014 column. A failure here takes focus only if J001101 and J001201
         ' both passed.
-        If Not (IsNumeric(J001401.Text)) Then
+        If Not (Decimal.TryParse(J001401.Text, Nothing)) Then
             J001401.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -83,7 +83,7 @@ Partial Public Class J07031F画
         '数値チェック(預け金)
         J001501.Text = StrConv(J001501.Text, VbStrConv.Narrow)
         ' Same check for the J0015 column of suffix 01.
-        If Not (IsNumeric(J001501.Text)) Then
+        If Not (Decimal.TryParse(J001501.Text, Nothing)) Then
             J001501.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -95,7 +95,7 @@ Partial Public Class J07031F画
         '数値チェック(買入債権)
         J001601.Text = StrConv(J001601.Text, VbStrConv.Narrow)
         ' Same check for the J0016 column, the last of the five columns for suffix 01.
-        If Not (IsNumeric(J001601.Text)) Then
+        If Not (Decimal.TryParse(J001601.Text, Nothing)) Then
             J001601.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -108,7 +108,7 @@ Partial Public Class J07031F画
         J001102.Text = StrConv(J001102.Text, VbStrConv.Narrow)
         ' Suffix 02 starts here and repeats the same five-column pattern. A failure in any
         ' suffix-02 field takes focus only if every suffix-01 field passed.
-        If Not (IsNumeric(J001102.Text)) Then
+        If Not (Decimal.TryParse(J001102.Text, Nothing)) Then
             J001102.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -120,7 +120,7 @@ Partial Public Class J07031F画
         '数値チェック(株式)
         J001202.Text = StrConv(J001202.Text, VbStrConv.Narrow)
         ' Same pattern for the J0012 column of suffix 02.
-        If Not (IsNumeric(J001202.Text)) Then
+        If Not (Decimal.TryParse(J001202.Text, Nothing)) Then
             J001202.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -131,7 +131,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(出資の受入)
         J001402.Text = StrConv(J001402.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001402.Text)) Then
+        If Not (Decimal.TryParse(J001402.Text, Nothing)) Then
             J001402.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -142,7 +142,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(預け金)
         J001502.Text = StrConv(J001502.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001502.Text)) Then
+        If Not (Decimal.TryParse(J001502.Text, Nothing)) Then
             J001502.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -153,7 +153,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(買入債権)
         J001602.Text = StrConv(J001602.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001602.Text)) Then
+        If Not (Decimal.TryParse(J001602.Text, Nothing)) Then
             J001602.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -165,7 +165,7 @@ Partial Public Class J07031F画
         '数値チェック(国債)
         J001103.Text = StrConv(J001103.Text, VbStrConv.Narrow)
         ' Suffix 03 starts here, in the same column order.
-        If Not (IsNumeric(J001103.Text)) Then
+        If Not (Decimal.TryParse(J001103.Text, Nothing)) Then
             J001103.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -176,7 +176,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(株式)
         J001203.Text = StrConv(J001203.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001203.Text)) Then
+        If Not (Decimal.TryParse(J001203.Text, Nothing)) Then
             J001203.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -187,7 +187,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(出資の受入)
         J001403.Text = StrConv(J001403.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001403.Text)) Then
+        If Not (Decimal.TryParse(J001403.Text, Nothing)) Then
             J001403.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -198,7 +198,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(預け金)
         J001503.Text = StrConv(J001503.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001503.Text)) Then
+        If Not (Decimal.TryParse(J001503.Text, Nothing)) Then
             J001503.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -209,7 +209,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(買入債権)
         J001603.Text = StrConv(J001603.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001603.Text)) Then
+        If Not (Decimal.TryParse(J001603.Text, Nothing)) Then
             J001603.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -221,7 +221,7 @@ Partial Public Class J07031F画
         '数値チェック(国債)
         J001104.Text = StrConv(J001104.Text, VbStrConv.Narrow)
         ' Suffix 04 starts here, in the same column order.
-        If Not (IsNumeric(J001104.Text)) Then
+        If Not (Decimal.TryParse(J001104.Text, Nothing)) Then
             J001104.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -232,7 +232,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(株式)
         J001204.Text = StrConv(J001204.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001204.Text)) Then
+        If Not (Decimal.TryParse(J001204.Text, Nothing)) Then
             J001204.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -243,7 +243,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(出資の受入)
         J001404.Text = StrConv(J001404.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001404.Text)) Then
+        If Not (Decimal.TryParse(J001404.Text, Nothing)) Then
             J001404.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -254,7 +254,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(預け金)
         J001504.Text = StrConv(J001504.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001504.Text)) Then
+        If Not (Decimal.TryParse(J001504.Text, Nothing)) Then
             J001504.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -265,7 +265,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(買入債権)
         J001604.Text = StrConv(J001604.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001604.Text)) Then
+        If Not (Decimal.TryParse(J001604.Text, Nothing)) Then
             J001604.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -277,7 +277,7 @@ Partial Public Class J07031F画
         '数値チェック(国債)
         J001105.Text = StrConv(J001105.Text, VbStrConv.Narrow)
         ' Suffix 05 starts here, in the same column order.
-        If Not (IsNumeric(J001105.Text)) Then
+        If Not (Decimal.TryParse(J001105.Text, Nothing)) Then
             J001105.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -288,7 +288,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(株式)
         J001205.Text = StrConv(J001205.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001205.Text)) Then
+        If Not (Decimal.TryParse(J001205.Text, Nothing)) Then
             J001205.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -299,7 +299,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(出資の受入)
         J001405.Text = StrConv(J001405.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001405.Text)) Then
+        If Not (Decimal.TryParse(J001405.Text, Nothing)) Then
             J001405.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -310,7 +310,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(預け金)
         J001505.Text = StrConv(J001505.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001505.Text)) Then
+        If Not (Decimal.TryParse(J001505.Text, Nothing)) Then
             J001505.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -321,7 +321,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(買入債権)
         J001605.Text = StrConv(J001605.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001605.Text)) Then
+        If Not (Decimal.TryParse(J001605.Text, Nothing)) Then
             J001605.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -333,7 +333,7 @@ Partial Public Class J07031F画
         '数値チェック(国債)
         J001106.Text = StrConv(J001106.Text, VbStrConv.Narrow)
         ' Suffix 06 starts here, in the same column order.
-        If Not (IsNumeric(J001106.Text)) Then
+        If Not (Decimal.TryParse(J001106.Text, Nothing)) Then
             J001106.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -344,7 +344,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(株式)
         J001206.Text = StrConv(J001206.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001206.Text)) Then
+        If Not (Decimal.TryParse(J001206.Text, Nothing)) Then
             J001206.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -355,7 +355,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(出資の受入)
         J001406.Text = StrConv(J001406.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001406.Text)) Then
+        If Not (Decimal.TryParse(J001406.Text, Nothing)) Then
             J001406.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -366,7 +366,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(預け金)
         J001506.Text = StrConv(J001506.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001506.Text)) Then
+        If Not (Decimal.TryParse(J001506.Text, Nothing)) Then
             J001506.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -377,7 +377,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(買入債権)
         J001606.Text = StrConv(J001606.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001606.Text)) Then
+        If Not (Decimal.TryParse(J001606.Text, Nothing)) Then
             J001606.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -389,7 +389,7 @@ Partial Public Class J07031F画
         '数値チェック(国債)
         J001107.Text = StrConv(J001107.Text, VbStrConv.Narrow)
         ' Suffix 07 starts here, in the same column order.
-        If Not (IsNumeric(J001107.Text)) Then
+        If Not (Decimal.TryParse(J001107.Text, Nothing)) Then
             J001107.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -400,7 +400,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(株式)
         J001207.Text = StrConv(J001207.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001207.Text)) Then
+        If Not (Decimal.TryParse(J001207.Text, Nothing)) Then
             J001207.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -411,7 +411,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(出資の受入)
         J001407.Text = StrConv(J001407.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001407.Text)) Then
+        If Not (Decimal.TryParse(J001407.Text, Nothing)) Then
             J001407.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -422,7 +422,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(預け金)
         J001507.Text = StrConv(J001507.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001507.Text)) Then
+        If Not (Decimal.TryParse(J001507.Text, Nothing)) Then
             J001507.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -433,7 +433,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(買入債権)
         J001607.Text = StrConv(J001607.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001607.Text)) Then
+        If Not (Decimal.TryParse(J001607.Text, Nothing)) Then
             J001607.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -445,7 +445,7 @@ Partial Public Class J07031F画
         '数値チェック(国債)
         J001108.Text = StrConv(J001108.Text, VbStrConv.Narrow)
         ' Suffix 08 starts here, in the same column order.
-        If Not (IsNumeric(J001108.Text)) Then
+        If Not (Decimal.TryParse(J001108.Text, Nothing)) Then
             J001108.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -456,7 +456,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(株式)
         J001208.Text = StrConv(J001208.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001208.Text)) Then
+        If Not (Decimal.TryParse(J001208.Text, Nothing)) Then
             J001208.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -467,7 +467,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(出資の受入)
         J001408.Text = StrConv(J001408.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001408.Text)) Then
+        If Not (Decimal.TryParse(J001408.Text, Nothing)) Then
             J001408.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -478,7 +478,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(預け金)
         J001508.Text = StrConv(J001508.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001508.Text)) Then
+        If Not (Decimal.TryParse(J001508.Text, Nothing)) Then
             J001508.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -489,7 +489,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(買入債権)
         J001608.Text = StrConv(J001608.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001608.Text)) Then
+        If Not (Decimal.TryParse(J001608.Text, Nothing)) Then
             J001608.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -501,7 +501,7 @@ Partial Public Class J07031F画
         '数値チェック(国債)
         J001109.Text = StrConv(J001109.Text, VbStrConv.Narrow)
         ' Suffix 09 starts here, in the same column order.
-        If Not (IsNumeric(J001109.Text)) Then
+        If Not (Decimal.TryParse(J001109.Text, Nothing)) Then
             J001109.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -512,7 +512,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(株式)
         J001209.Text = StrConv(J001209.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001209.Text)) Then
+        If Not (Decimal.TryParse(J001209.Text, Nothing)) Then
             J001209.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -523,7 +523,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(出資の受入)
         J001409.Text = StrConv(J001409.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001409.Text)) Then
+        If Not (Decimal.TryParse(J001409.Text, Nothing)) Then
             J001409.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -534,7 +534,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(預け金)
         J001509.Text = StrConv(J001509.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001509.Text)) Then
+        If Not (Decimal.TryParse(J001509.Text, Nothing)) Then
             J001509.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -545,7 +545,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(買入債権)
         J001609.Text = StrConv(J001609.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001609.Text)) Then
+        If Not (Decimal.TryParse(J001609.Text, Nothing)) Then
             J001609.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -557,7 +557,7 @@ Partial Public Class J07031F画
         '数値チェック(国債)
         J001110.Text = StrConv(J001110.Text, VbStrConv.Narrow)
         ' Suffix 10 starts here, in the same column order.
-        If Not (IsNumeric(J001110.Text)) Then
+        If Not (Decimal.TryParse(J001110.Text, Nothing)) Then
             J001110.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -568,7 +568,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(株式)
         J001210.Text = StrConv(J001210.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001210.Text)) Then
+        If Not (Decimal.TryParse(J001210.Text, Nothing)) Then
             J001210.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -579,7 +579,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(出資の受入)
         J001410.Text = StrConv(J001410.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001410.Text)) Then
+        If Not (Decimal.TryParse(J001410.Text, Nothing)) Then
             J001410.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -590,7 +590,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(預け金)
         J001510.Text = StrConv(J001510.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001510.Text)) Then
+        If Not (Decimal.TryParse(J001510.Text, Nothing)) Then
             J001510.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -601,7 +601,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(買入債権)
         J001610.Text = StrConv(J001610.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001610.Text)) Then
+        If Not (Decimal.TryParse(J001610.Text, Nothing)) Then
             J001610.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -613,7 +613,7 @@ Partial Public Class J07031F画
         '数値チェック(国債)
         J001111.Text = StrConv(J001111.Text, VbStrConv.Narrow)
         ' Suffix 11 starts here, in the same column order.
-        If Not (IsNumeric(J001111.Text)) Then
+        If Not (Decimal.TryParse(J001111.Text, Nothing)) Then
             J001111.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -624,7 +624,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(株式)
         J001211.Text = StrConv(J001211.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001211.Text)) Then
+        If Not (Decimal.TryParse(J001211.Text, Nothing)) Then
             J001211.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -635,7 +635,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(出資の受入)
         J001411.Text = StrConv(J001411.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001411.Text)) Then
+        If Not (Decimal.TryParse(J001411.Text, Nothing)) Then
             J001411.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -646,7 +646,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(預け金)
         J001511.Text = StrConv(J001511.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001511.Text)) Then
+        If Not (Decimal.TryParse(J001511.Text, Nothing)) Then
             J001511.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -657,7 +657,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(買入債権)
         J001611.Text = StrConv(J001611.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001611.Text)) Then
+        If Not (Decimal.TryParse(J001611.Text, Nothing)) Then
             J001611.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -669,7 +669,7 @@ Partial Public Class J07031F画
         '数値チェック(国債)
         J001112.Text = StrConv(J001112.Text, VbStrConv.Narrow)
         ' Suffix 12 starts here, in the same column order.
-        If Not (IsNumeric(J001112.Text)) Then
+        If Not (Decimal.TryParse(J001112.Text, Nothing)) Then
             J001112.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -680,7 +680,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(株式)
         J001212.Text = StrConv(J001212.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001212.Text)) Then
+        If Not (Decimal.TryParse(J001212.Text, Nothing)) Then
             J001212.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -691,7 +691,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(出資の受入)
         J001412.Text = StrConv(J001412.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001412.Text)) Then
+        If Not (Decimal.TryParse(J001412.Text, Nothing)) Then
             J001412.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -702,7 +702,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(預け金)
         J001512.Text = StrConv(J001512.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001512.Text)) Then
+        If Not (Decimal.TryParse(J001512.Text, Nothing)) Then
             J001512.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -713,7 +713,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(買入債権)
         J001612.Text = StrConv(J001612.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001612.Text)) Then
+        If Not (Decimal.TryParse(J001612.Text, Nothing)) Then
             J001612.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -725,7 +725,7 @@ Partial Public Class J07031F画
         '数値チェック(国債)
         J001113.Text = StrConv(J001113.Text, VbStrConv.Narrow)
         ' Suffix 13 starts here, in the same column order.
-        If Not (IsNumeric(J001113.Text)) Then
+        If Not (Decimal.TryParse(J001113.Text, Nothing)) Then
             J001113.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -736,7 +736,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(株式)
         J001213.Text = StrConv(J001213.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001213.Text)) Then
+        If Not (Decimal.TryParse(J001213.Text, Nothing)) Then
             J001213.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -747,7 +747,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(出資の受入)
         J001413.Text = StrConv(J001413.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001413.Text)) Then
+        If Not (Decimal.TryParse(J001413.Text, Nothing)) Then
             J001413.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -758,7 +758,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(預け金)
         J001513.Text = StrConv(J001513.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001513.Text)) Then
+        If Not (Decimal.TryParse(J001513.Text, Nothing)) Then
             J001513.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -769,7 +769,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(買入債権)
         J001613.Text = StrConv(J001613.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001613.Text)) Then
+        If Not (Decimal.TryParse(J001613.Text, Nothing)) Then
             J001613.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -781,7 +781,7 @@ Partial Public Class J07031F画
         '数値チェック(国債)
         J001114.Text = StrConv(J001114.Text, VbStrConv.Narrow)
         ' Suffix 14 starts here, in the same column order.
-        If Not (IsNumeric(J001114.Text)) Then
+        If Not (Decimal.TryParse(J001114.Text, Nothing)) Then
             J001114.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -792,7 +792,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(株式)
         J001214.Text = StrConv(J001214.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001214.Text)) Then
+        If Not (Decimal.TryParse(J001214.Text, Nothing)) Then
             J001214.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -803,7 +803,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(出資の受入)
         J001414.Text = StrConv(J001414.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001414.Text)) Then
+        If Not (Decimal.TryParse(J001414.Text, Nothing)) Then
             J001414.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -814,7 +814,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(預け金)
         J001514.Text = StrConv(J001514.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001514.Text)) Then
+        If Not (Decimal.TryParse(J001514.Text, Nothing)) Then
             J001514.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -825,7 +825,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(買入債権)
         J001614.Text = StrConv(J001614.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001614.Text)) Then
+        If Not (Decimal.TryParse(J001614.Text, Nothing)) Then
             J001614.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -837,7 +837,7 @@ Partial Public Class J07031F画
         '数値チェック(国債)
         J001115.Text = StrConv(J001115.Text, VbStrConv.Narrow)
         ' Suffix 15 starts here, in the same column order.
-        If Not (IsNumeric(J001115.Text)) Then
+        If Not (Decimal.TryParse(J001115.Text, Nothing)) Then
             J001115.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -848,7 +848,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(株式)
         J001215.Text = StrConv(J001215.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001215.Text)) Then
+        If Not (Decimal.TryParse(J001215.Text, Nothing)) Then
             J001215.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -859,7 +859,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(出資の受入)
         J001415.Text = StrConv(J001415.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001415.Text)) Then
+        If Not (Decimal.TryParse(J001415.Text, Nothing)) Then
             J001415.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -870,7 +870,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(預け金)
         J001515.Text = StrConv(J001515.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001515.Text)) Then
+        If Not (Decimal.TryParse(J001515.Text, Nothing)) Then
             J001515.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -881,7 +881,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(買入債権)
         J001615.Text = StrConv(J001615.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001615.Text)) Then
+        If Not (Decimal.TryParse(J001615.Text, Nothing)) Then
             J001615.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -893,7 +893,7 @@ Partial Public Class J07031F画
         '数値チェック(国債)
         J001116.Text = StrConv(J001116.Text, VbStrConv.Narrow)
         ' Suffix 16 starts here, in the same column order.
-        If Not (IsNumeric(J001116.Text)) Then
+        If Not (Decimal.TryParse(J001116.Text, Nothing)) Then
             J001116.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -904,7 +904,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(株式)
         J001216.Text = StrConv(J001216.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001216.Text)) Then
+        If Not (Decimal.TryParse(J001216.Text, Nothing)) Then
             J001216.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -915,7 +915,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(出資の受入)
         J001416.Text = StrConv(J001416.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001416.Text)) Then
+        If Not (Decimal.TryParse(J001416.Text, Nothing)) Then
             J001416.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -926,7 +926,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(預け金)
         J001516.Text = StrConv(J001516.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001516.Text)) Then
+        If Not (Decimal.TryParse(J001516.Text, Nothing)) Then
             J001516.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -937,7 +937,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(買入債権)
         J001616.Text = StrConv(J001616.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001616.Text)) Then
+        If Not (Decimal.TryParse(J001616.Text, Nothing)) Then
             J001616.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -949,7 +949,7 @@ Partial Public Class J07031F画
         '数値チェック(国債)
         J001117.Text = StrConv(J001117.Text, VbStrConv.Narrow)
         ' Suffix 17 starts here, in the same column order.
-        If Not (IsNumeric(J001117.Text)) Then
+        If Not (Decimal.TryParse(J001117.Text, Nothing)) Then
             J001117.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -960,7 +960,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(株式)
         J001217.Text = StrConv(J001217.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001217.Text)) Then
+        If Not (Decimal.TryParse(J001217.Text, Nothing)) Then
             J001217.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -971,7 +971,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(出資の受入)
         J001417.Text = StrConv(J001417.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001417.Text)) Then
+        If Not (Decimal.TryParse(J001417.Text, Nothing)) Then
             J001417.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -982,7 +982,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(預け金)
         J001517.Text = StrConv(J001517.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001517.Text)) Then
+        If Not (Decimal.TryParse(J001517.Text, Nothing)) Then
             J001517.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -993,7 +993,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(買入債権)
         J001617.Text = StrConv(J001617.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001617.Text)) Then
+        If Not (Decimal.TryParse(J001617.Text, Nothing)) Then
             J001617.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1005,7 +1005,7 @@ Partial Public Class J07031F画
         '数値チェック(国債)
         J001118.Text = StrConv(J001118.Text, VbStrConv.Narrow)
         ' Suffix 18 starts here. It is the last suffix with a J0016 block in this method.
-        If Not (IsNumeric(J001118.Text)) Then
+        If Not (Decimal.TryParse(J001118.Text, Nothing)) Then
             J001118.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1016,7 +1016,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(株式)
         J001218.Text = StrConv(J001218.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001218.Text)) Then
+        If Not (Decimal.TryParse(J001218.Text, Nothing)) Then
             J001218.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1027,7 +1027,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(出資の受入)
         J001418.Text = StrConv(J001418.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001418.Text)) Then
+        If Not (Decimal.TryParse(J001418.Text, Nothing)) Then
             J001418.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1038,7 +1038,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(預け金)
         J001518.Text = StrConv(J001518.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001518.Text)) Then
+        If Not (Decimal.TryParse(J001518.Text, Nothing)) Then
             J001518.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1051,7 +1051,7 @@ Partial Public Class J07031F画
         J001618.Text = StrConv(J001618.Text, VbStrConv.Narrow)
         ' This is the last J0016 field this method checks. From suffix 19 on, each suffix has four
         ' blocks: J0011, J0012, J0014 and J0015.
-        If Not (IsNumeric(J001618.Text)) Then
+        If Not (Decimal.TryParse(J001618.Text, Nothing)) Then
             J001618.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1064,7 +1064,7 @@ Partial Public Class J07031F画
         J001119.Text = StrConv(J001119.Text, VbStrConv.Narrow)
         ' Suffix 19 starts here. The blocks now run J0011, J0012, J0014, J0015 and then go on to
         ' the next suffix.
-        If Not (IsNumeric(J001119.Text)) Then
+        If Not (Decimal.TryParse(J001119.Text, Nothing)) Then
             J001119.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1075,7 +1075,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(株式)
         J001219.Text = StrConv(J001219.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001219.Text)) Then
+        If Not (Decimal.TryParse(J001219.Text, Nothing)) Then
             J001219.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1086,7 +1086,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(出資の受入)
         J001419.Text = StrConv(J001419.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001419.Text)) Then
+        If Not (Decimal.TryParse(J001419.Text, Nothing)) Then
             J001419.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1098,7 +1098,7 @@ Partial Public Class J07031F画
         '数値チェック(預け金)
         J001519.Text = StrConv(J001519.Text, VbStrConv.Narrow)
         ' This is the last block for suffix 19. The next block is J001120, not a J0016 field.
-        If Not (IsNumeric(J001519.Text)) Then
+        If Not (Decimal.TryParse(J001519.Text, Nothing)) Then
             J001519.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1110,7 +1110,7 @@ Partial Public Class J07031F画
         '数値チェック(国債)
         J001120.Text = StrConv(J001120.Text, VbStrConv.Narrow)
         ' Suffix 20 starts here, with four fields per suffix.
-        If Not (IsNumeric(J001120.Text)) Then
+        If Not (Decimal.TryParse(J001120.Text, Nothing)) Then
             J001120.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1121,7 +1121,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(株式)
         J001220.Text = StrConv(J001220.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001220.Text)) Then
+        If Not (Decimal.TryParse(J001220.Text, Nothing)) Then
             J001220.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1132,7 +1132,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(出資の受入)
         J001420.Text = StrConv(J001420.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001420.Text)) Then
+        If Not (Decimal.TryParse(J001420.Text, Nothing)) Then
             J001420.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1143,7 +1143,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(預け金)
         J001520.Text = StrConv(J001520.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001520.Text)) Then
+        If Not (Decimal.TryParse(J001520.Text, Nothing)) Then
             J001520.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1155,7 +1155,7 @@ Partial Public Class J07031F画
         '数値チェック(国債)
         J001121.Text = StrConv(J001121.Text, VbStrConv.Narrow)
         ' Suffix 21 starts here, with four fields per suffix.
-        If Not (IsNumeric(J001121.Text)) Then
+        If Not (Decimal.TryParse(J001121.Text, Nothing)) Then
             J001121.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1166,7 +1166,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(株式)
         J001221.Text = StrConv(J001221.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001221.Text)) Then
+        If Not (Decimal.TryParse(J001221.Text, Nothing)) Then
             J001221.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1177,7 +1177,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(出資の受入)
         J001421.Text = StrConv(J001421.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001421.Text)) Then
+        If Not (Decimal.TryParse(J001421.Text, Nothing)) Then
             J001421.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1188,7 +1188,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(預け金)
         J001521.Text = StrConv(J001521.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001521.Text)) Then
+        If Not (Decimal.TryParse(J001521.Text, Nothing)) Then
             J001521.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1200,7 +1200,7 @@ Partial Public Class J07031F画
         '数値チェック(国債)
         J001122.Text = StrConv(J001122.Text, VbStrConv.Narrow)
         ' Suffix 22 starts here, with four fields per suffix.
-        If Not (IsNumeric(J001122.Text)) Then
+        If Not (Decimal.TryParse(J001122.Text, Nothing)) Then
             J001122.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1211,7 +1211,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(株式)
         J001222.Text = StrConv(J001222.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001222.Text)) Then
+        If Not (Decimal.TryParse(J001222.Text, Nothing)) Then
             J001222.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1222,7 +1222,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(出資の受入)
         J001422.Text = StrConv(J001422.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001422.Text)) Then
+        If Not (Decimal.TryParse(J001422.Text, Nothing)) Then
             J001422.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1233,7 +1233,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(預け金)
         J001522.Text = StrConv(J001522.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001522.Text)) Then
+        If Not (Decimal.TryParse(J001522.Text, Nothing)) Then
             J001522.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1245,7 +1245,7 @@ Partial Public Class J07031F画
         '数値チェック(国債)
         J001123.Text = StrConv(J001123.Text, VbStrConv.Narrow)
         ' Suffix 23 starts here, with four fields per suffix.
-        If Not (IsNumeric(J001123.Text)) Then
+        If Not (Decimal.TryParse(J001123.Text, Nothing)) Then
             J001123.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1256,7 +1256,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(株式)
         J001223.Text = StrConv(J001223.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001223.Text)) Then
+        If Not (Decimal.TryParse(J001223.Text, Nothing)) Then
             J001223.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1267,7 +1267,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(出資の受入)
         J001423.Text = StrConv(J001423.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001423.Text)) Then
+        If Not (Decimal.TryParse(J001423.Text, Nothing)) Then
             J001423.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1278,7 +1278,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(預け金)
         J001523.Text = StrConv(J001523.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001523.Text)) Then
+        If Not (Decimal.TryParse(J001523.Text, Nothing)) Then
             J001523.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1290,7 +1290,7 @@ Partial Public Class J07031F画
         '数値チェック(国債)
         J001124.Text = StrConv(J001124.Text, VbStrConv.Narrow)
         ' Suffix 24 starts here, with four fields per suffix.
-        If Not (IsNumeric(J001124.Text)) Then
+        If Not (Decimal.TryParse(J001124.Text, Nothing)) Then
             J001124.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1301,7 +1301,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(株式)
         J001224.Text = StrConv(J001224.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001224.Text)) Then
+        If Not (Decimal.TryParse(J001224.Text, Nothing)) Then
             J001224.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1312,7 +1312,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(出資の受入)
         J001424.Text = StrConv(J001424.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001424.Text)) Then
+        If Not (Decimal.TryParse(J001424.Text, Nothing)) Then
             J001424.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1323,7 +1323,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(預け金)
         J001524.Text = StrConv(J001524.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001524.Text)) Then
+        If Not (Decimal.TryParse(J001524.Text, Nothing)) Then
             J001524.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1335,7 +1335,7 @@ Partial Public Class J07031F画
         '数値チェック(国債)
         J001125.Text = StrConv(J001125.Text, VbStrConv.Narrow)
         ' Suffix 25 starts here, with four fields per suffix.
-        If Not (IsNumeric(J001125.Text)) Then
+        If Not (Decimal.TryParse(J001125.Text, Nothing)) Then
             J001125.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1346,7 +1346,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(株式)
         J001225.Text = StrConv(J001225.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001225.Text)) Then
+        If Not (Decimal.TryParse(J001225.Text, Nothing)) Then
             J001225.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1357,7 +1357,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(出資の受入)
         J001425.Text = StrConv(J001425.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001425.Text)) Then
+        If Not (Decimal.TryParse(J001425.Text, Nothing)) Then
             J001425.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1368,7 +1368,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(預け金)
         J001525.Text = StrConv(J001525.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001525.Text)) Then
+        If Not (Decimal.TryParse(J001525.Text, Nothing)) Then
             J001525.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1380,7 +1380,7 @@ Partial Public Class J07031F画
         '数値チェック(国債)
         J001126.Text = StrConv(J001126.Text, VbStrConv.Narrow)
         ' Suffix 26 starts here, with four fields per suffix.
-        If Not (IsNumeric(J001126.Text)) Then
+        If Not (Decimal.TryParse(J001126.Text, Nothing)) Then
             J001126.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1391,7 +1391,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(株式)
         J001226.Text = StrConv(J001226.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001226.Text)) Then
+        If Not (Decimal.TryParse(J001226.Text, Nothing)) Then
             J001226.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1402,7 +1402,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(出資の受入)
         J001426.Text = StrConv(J001426.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001426.Text)) Then
+        If Not (Decimal.TryParse(J001426.Text, Nothing)) Then
             J001426.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1413,7 +1413,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(預け金)
         J001526.Text = StrConv(J001526.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001526.Text)) Then
+        If Not (Decimal.TryParse(J001526.Text, Nothing)) Then
             J001526.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1425,7 +1425,7 @@ Partial Public Class J07031F画
         '数値チェック(国債)
         J001127.Text = StrConv(J001127.Text, VbStrConv.Narrow)
         ' Suffix 27 starts here, with four fields per suffix.
-        If Not (IsNumeric(J001127.Text)) Then
+        If Not (Decimal.TryParse(J001127.Text, Nothing)) Then
             J001127.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1436,7 +1436,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(株式)
         J001227.Text = StrConv(J001227.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001227.Text)) Then
+        If Not (Decimal.TryParse(J001227.Text, Nothing)) Then
             J001227.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1447,7 +1447,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(出資の受入)
         J001427.Text = StrConv(J001427.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001427.Text)) Then
+        If Not (Decimal.TryParse(J001427.Text, Nothing)) Then
             J001427.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1458,7 +1458,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(預け金)
         J001527.Text = StrConv(J001527.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001527.Text)) Then
+        If Not (Decimal.TryParse(J001527.Text, Nothing)) Then
             J001527.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1470,7 +1470,7 @@ Partial Public Class J07031F画
         '数値チェック(国債)
         J001128.Text = StrConv(J001128.Text, VbStrConv.Narrow)
         ' Suffix 28 starts here, with four fields per suffix.
-        If Not (IsNumeric(J001128.Text)) Then
+        If Not (Decimal.TryParse(J001128.Text, Nothing)) Then
             J001128.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1481,7 +1481,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(株式)
         J001228.Text = StrConv(J001228.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001228.Text)) Then
+        If Not (Decimal.TryParse(J001228.Text, Nothing)) Then
             J001228.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1492,7 +1492,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(出資の受入)
         J001428.Text = StrConv(J001428.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001428.Text)) Then
+        If Not (Decimal.TryParse(J001428.Text, Nothing)) Then
             J001428.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1503,7 +1503,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(預け金)
         J001528.Text = StrConv(J001528.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001528.Text)) Then
+        If Not (Decimal.TryParse(J001528.Text, Nothing)) Then
             J001528.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1515,7 +1515,7 @@ Partial Public Class J07031F画
         '数値チェック(国債)
         J001129.Text = StrConv(J001129.Text, VbStrConv.Narrow)
         ' Suffix 29 starts here, with four fields per suffix.
-        If Not (IsNumeric(J001129.Text)) Then
+        If Not (Decimal.TryParse(J001129.Text, Nothing)) Then
             J001129.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1526,7 +1526,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(株式)
         J001229.Text = StrConv(J001229.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001229.Text)) Then
+        If Not (Decimal.TryParse(J001229.Text, Nothing)) Then
             J001229.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1537,7 +1537,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(出資の受入)
         J001429.Text = StrConv(J001429.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001429.Text)) Then
+        If Not (Decimal.TryParse(J001429.Text, Nothing)) Then
             J001429.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1548,7 +1548,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(預け金)
         J001529.Text = StrConv(J001529.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001529.Text)) Then
+        If Not (Decimal.TryParse(J001529.Text, Nothing)) Then
             J001529.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1560,7 +1560,7 @@ Partial Public Class J07031F画
         '数値チェック(国債)
         J001130.Text = StrConv(J001130.Text, VbStrConv.Narrow)
         ' Suffix 30 starts here, with four fields per suffix.
-        If Not (IsNumeric(J001130.Text)) Then
+        If Not (Decimal.TryParse(J001130.Text, Nothing)) Then
             J001130.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1571,7 +1571,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(株式)
         J001230.Text = StrConv(J001230.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001230.Text)) Then
+        If Not (Decimal.TryParse(J001230.Text, Nothing)) Then
             J001230.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1582,7 +1582,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(出資の受入)
         J001430.Text = StrConv(J001430.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001430.Text)) Then
+        If Not (Decimal.TryParse(J001430.Text, Nothing)) Then
             J001430.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1593,7 +1593,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(預け金)
         J001530.Text = StrConv(J001530.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001530.Text)) Then
+        If Not (Decimal.TryParse(J001530.Text, Nothing)) Then
             J001530.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1605,7 +1605,7 @@ Partial Public Class J07031F画
         '数値チェック(国債)
         J001131.Text = StrConv(J001131.Text, VbStrConv.Narrow)
         ' Suffix 31 starts here, with four fields per suffix.
-        If Not (IsNumeric(J001131.Text)) Then
+        If Not (Decimal.TryParse(J001131.Text, Nothing)) Then
             J001131.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1616,7 +1616,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(株式)
         J001231.Text = StrConv(J001231.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001231.Text)) Then
+        If Not (Decimal.TryParse(J001231.Text, Nothing)) Then
             J001231.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1627,7 +1627,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(出資の受入)
         J001431.Text = StrConv(J001431.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001431.Text)) Then
+        If Not (Decimal.TryParse(J001431.Text, Nothing)) Then
             J001431.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1638,7 +1638,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(預け金)
         J001531.Text = StrConv(J001531.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001531.Text)) Then
+        If Not (Decimal.TryParse(J001531.Text, Nothing)) Then
             J001531.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1650,7 +1650,7 @@ Partial Public Class J07031F画
         '数値チェック(国債)
         J001132.Text = StrConv(J001132.Text, VbStrConv.Narrow)
         ' Suffix 32 starts here, with four fields per suffix.
-        If Not (IsNumeric(J001132.Text)) Then
+        If Not (Decimal.TryParse(J001132.Text, Nothing)) Then
             J001132.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1661,7 +1661,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(株式)
         J001232.Text = StrConv(J001232.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001232.Text)) Then
+        If Not (Decimal.TryParse(J001232.Text, Nothing)) Then
             J001232.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1672,7 +1672,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(出資の受入)
         J001432.Text = StrConv(J001432.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001432.Text)) Then
+        If Not (Decimal.TryParse(J001432.Text, Nothing)) Then
             J001432.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1683,7 +1683,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(預け金)
         J001532.Text = StrConv(J001532.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001532.Text)) Then
+        If Not (Decimal.TryParse(J001532.Text, Nothing)) Then
             J001532.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1695,7 +1695,7 @@ Partial Public Class J07031F画
         '数値チェック(国債)
         J001133.Text = StrConv(J001133.Text, VbStrConv.Narrow)
         ' Suffix 33 starts here, with four fields per suffix.
-        If Not (IsNumeric(J001133.Text)) Then
+        If Not (Decimal.TryParse(J001133.Text, Nothing)) Then
             J001133.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1706,7 +1706,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(株式)
         J001233.Text = StrConv(J001233.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001233.Text)) Then
+        If Not (Decimal.TryParse(J001233.Text, Nothing)) Then
             J001233.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1717,7 +1717,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(出資の受入)
         J001433.Text = StrConv(J001433.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001433.Text)) Then
+        If Not (Decimal.TryParse(J001433.Text, Nothing)) Then
             J001433.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1728,7 +1728,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(預け金)
         J001533.Text = StrConv(J001533.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001533.Text)) Then
+        If Not (Decimal.TryParse(J001533.Text, Nothing)) Then
             J001533.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1740,7 +1740,7 @@ Partial Public Class J07031F画
         '数値チェック(国債)
         J001134.Text = StrConv(J001134.Text, VbStrConv.Narrow)
         ' Suffix 34 starts here, with four fields per suffix.
-        If Not (IsNumeric(J001134.Text)) Then
+        If Not (Decimal.TryParse(J001134.Text, Nothing)) Then
             J001134.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1751,7 +1751,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(株式)
         J001234.Text = StrConv(J001234.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001234.Text)) Then
+        If Not (Decimal.TryParse(J001234.Text, Nothing)) Then
             J001234.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1762,7 +1762,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(出資の受入)
         J001434.Text = StrConv(J001434.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001434.Text)) Then
+        If Not (Decimal.TryParse(J001434.Text, Nothing)) Then
             J001434.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1773,7 +1773,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(預け金)
         J001534.Text = StrConv(J001534.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001534.Text)) Then
+        If Not (Decimal.TryParse(J001534.Text, Nothing)) Then
             J001534.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1785,7 +1785,7 @@ Partial Public Class J07031F画
         '数値チェック(国債)
         J001135.Text = StrConv(J001135.Text, VbStrConv.Narrow)
         ' Suffix 35 starts here, with four fields per suffix.
-        If Not (IsNumeric(J001135.Text)) Then
+        If Not (Decimal.TryParse(J001135.Text, Nothing)) Then
             J001135.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1796,7 +1796,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(株式)
         J001235.Text = StrConv(J001235.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001235.Text)) Then
+        If Not (Decimal.TryParse(J001235.Text, Nothing)) Then
             J001235.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1807,7 +1807,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(出資の受入)
         J001435.Text = StrConv(J001435.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001435.Text)) Then
+        If Not (Decimal.TryParse(J001435.Text, Nothing)) Then
             J001435.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1818,7 +1818,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(預け金)
         J001535.Text = StrConv(J001535.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001535.Text)) Then
+        If Not (Decimal.TryParse(J001535.Text, Nothing)) Then
             J001535.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1830,7 +1830,7 @@ Partial Public Class J07031F画
         '数値チェック(国債)
         J001136.Text = StrConv(J001136.Text, VbStrConv.Narrow)
         ' Suffix 36 starts here. It is the last suffix checked.
-        If Not (IsNumeric(J001136.Text)) Then
+        If Not (Decimal.TryParse(J001136.Text, Nothing)) Then
             J001136.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1841,7 +1841,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(株式)
         J001236.Text = StrConv(J001236.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001236.Text)) Then
+        If Not (Decimal.TryParse(J001236.Text, Nothing)) Then
             J001236.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1852,7 +1852,7 @@ Partial Public Class J07031F画
         End If
         '数値チェック(出資の受入)
         J001436.Text = StrConv(J001436.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001436.Text)) Then
+        If Not (Decimal.TryParse(J001436.Text, Nothing)) Then
             J001436.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定
@@ -1864,7 +1864,7 @@ Partial Public Class J07031F画
         '数値チェック(預け金)
         J001536.Text = StrConv(J001536.Text, VbStrConv.Narrow)
         ' This is the last field checked. It takes focus only if every earlier field passed.
-        If Not (IsNumeric(J001536.Text)) Then
+        If Not (Decimal.TryParse(J001536.Text, Nothing)) Then
             J001536.Text = 0
             If rtn_chk = False Then
                 rtn_chk = True  '戻り値設定

@@ -28,7 +28,7 @@ Partial Public Class J07032F画
         ' failing field in this order, not its place on the screen, is the one that receives
         ' focus.
         J001601.Text = StrConv(J001601.Text, VbStrConv.Narrow, 0)
-        ' A blank box fails IsNumeric, so an empty field counts as an error and is set to 0. It is
+        ' A blank box fails Decimal.TryParse, so an empty field counts as an error and is set to 0. It is
         ' not skipped. A passing value is rewritten with the pattern "###,###,###,##0". That
         ' pattern has no decimal part, so fractions are rounded away, for example "1234567.6"
         ' becomes "1,234,568". There is no range check, so negative amounts keep their sign, for
@@ -37,7 +37,7 @@ Partial Public Class J07032F画
         ' current culture, because String.Format is given no provider. A failing value is replaced
         ' by the integer 0, which converts to the text "0", the same text a valid zero gets from
         ' the pattern.
-        If IsNumeric(J001601.Text) = False Then
+        If Decimal.TryParse(J001601.Text, Nothing) = False Then
             ' 数値でない場合
             J001601.Text = 0
             ' Only the first failure records a focus target. This guard keeps the earliest field
@@ -58,7 +58,7 @@ Partial Public Class J07032F画
         ' This block and every block after it repeat the steps above. Each one differs only in the
         ' box it reads and writes, and in its position in the focus order.
         J001101.Text = StrConv(J001101.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001101.Text) = False Then
+        If Decimal.TryParse(J001101.Text, Nothing) = False Then
             ' 数値でない場合
             J001101.Text = 0
             If RtnErr = False Then
@@ -70,7 +70,7 @@ Partial Public Class J07032F画
             J001101.Text = String.Format("{0:###,###,###,##0}", CDec(J001101.Text))
         End If
         J001201.Text = StrConv(J001201.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001201.Text) = False Then
+        If Decimal.TryParse(J001201.Text, Nothing) = False Then
             ' 数値でない場合
             J001201.Text = 0
             If RtnErr = False Then
@@ -82,7 +82,7 @@ Partial Public Class J07032F画
             J001201.Text = String.Format("{0:###,###,###,##0}", CDec(J001201.Text))
         End If
         J001401.Text = StrConv(J001401.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001401.Text) = False Then
+        If Decimal.TryParse(J001401.Text, Nothing) = False Then
             ' 数値でない場合
             J001401.Text = 0
             If RtnErr = False Then
@@ -94,7 +94,7 @@ Partial Public Class J07032F画
             J001401.Text = String.Format("{0:###,###,###,##0}", CDec(J001401.Text))
         End If
         J001501.Text = StrConv(J001501.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001501.Text) = False Then
+        If Decimal.TryParse(J001501.Text, Nothing) = False Then
             ' 数値でない場合
             J001501.Text = 0
             If RtnErr = False Then
@@ -106,7 +106,7 @@ Partial Public Class J07032F画
             J001501.Text = String.Format("{0:###,###,###,##0}", CDec(J001501.Text))
         End If
         J001602.Text = StrConv(J001602.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001602.Text) = False Then
+        If Decimal.TryParse(J001602.Text, Nothing) = False Then
             ' 数値でない場合
             J001602.Text = 0
             If RtnErr = False Then
@@ -118,7 +118,7 @@ Partial Public Class J07032F画
             J001602.Text = String.Format("{0:###,###,###,##0}", CDec(J001602.Text))
         End If
         J001102.Text = StrConv(J001102.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001102.Text) = False Then
+        If Decimal.TryParse(J001102.Text, Nothing) = False Then
             ' 数値でない場合
             J001102.Text = 0
             If RtnErr = False Then
@@ -130,7 +130,7 @@ Partial Public Class J07032F画
             J001102.Text = String.Format("{0:###,###,###,##0}", CDec(J001102.Text))
         End If
         J001202.Text = StrConv(J001202.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001202.Text) = False Then
+        If Decimal.TryParse(J001202.Text, Nothing) = False Then
             ' 数値でない場合
             J001202.Text = 0
             If RtnErr = False Then
@@ -142,7 +142,7 @@ Partial Public Class J07032F画
             J001202.Text = String.Format("{0:###,###,###,##0}", CDec(J001202.Text))
         End If
         J001402.Text = StrConv(J001402.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001402.Text) = False Then
+        If Decimal.TryParse(J001402.Text, Nothing) = False Then
             ' 数値でない場合
             J001402.Text = 0
             If RtnErr = False Then
@@ -154,7 +154,7 @@ Partial Public Class J07032F画
             J001402.Text = String.Format("{0:###,###,###,##0}", CDec(J001402.Text))
         End If
         J001502.Text = StrConv(J001502.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001502.Text) = False Then
+        If Decimal.TryParse(J001502.Text, Nothing) = False Then
             ' 数値でない場合
             J001502.Text = 0
             If RtnErr = False Then
@@ -166,7 +166,7 @@ Partial Public Class J07032F画
             J001502.Text = String.Format("{0:###,###,###,##0}", CDec(J001502.Text))
         End If
         J001603.Text = StrConv(J001603.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001603.Text) = False Then
+        If Decimal.TryParse(J001603.Text, Nothing) = False Then
             ' 数値でない場合
             J001603.Text = 0
             If RtnErr = False Then
@@ -178,7 +178,7 @@ Partial Public Class J07032F画
             J001603.Text = String.Format("{0:###,###,###,##0}", CDec(J001603.Text))
         End If
         J001103.Text = StrConv(J001103.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001103.Text) = False Then
+        If Decimal.TryParse(J001103.Text, Nothing) = False Then
             ' 数値でない場合
             J001103.Text = 0
             If RtnErr = False Then
@@ -190,7 +190,7 @@ Partial Public Class J07032F画
             J001103.Text = String.Format("{0:###,###,###,##0}", CDec(J001103.Text))
         End If
         J001203.Text = StrConv(J001203.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001203.Text) = False Then
+        If Decimal.TryParse(J001203.Text, Nothing) = False Then
             ' 数値でない場合
             J001203.Text = 0
             If RtnErr = False Then
@@ -202,7 +202,7 @@ Partial Public Class J07032F画
             J001203.Text = String.Format("{0:###,###,###,##0}", CDec(J001203.Text))
         End If
         J001403.Text = StrConv(J001403.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001403.Text) = False Then
+        If Decimal.TryParse(J001403.Text, Nothing) = False Then
             ' 数値でない場合
             J001403.Text = 0
             If RtnErr = False Then
@@ -214,7 +214,7 @@ Partial Public Class J07032F画
             J001403.Text = String.Format("{0:###,###,###,##0}", CDec(J001403.Text))
         End If
         J001503.Text = StrConv(J001503.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001503.Text) = False Then
+        If Decimal.TryParse(J001503.Text, Nothing) = False Then
             ' 数値でない場合
             J001503.Text = 0
             If RtnErr = False Then
@@ -226,7 +226,7 @@ Partial Public Class J07032F画
             J001503.Text = String.Format("{0:###,###,###,##0}", CDec(J001503.Text))
         End If
         J001604.Text = StrConv(J001604.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001604.Text) = False Then
+        If Decimal.TryParse(J001604.Text, Nothing) = False Then
             ' 数値でない場合
             J001604.Text = 0
             If RtnErr = False Then
@@ -238,7 +238,7 @@ Partial Public Class J07032F画
             J001604.Text = String.Format("{0:###,###,###,##0}", CDec(J001604.Text))
         End If
         J001104.Text = StrConv(J001104.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001104.Text) = False Then
+        If Decimal.TryParse(J001104.Text, Nothing) = False Then
             ' 数値でない場合
             J001104.Text = 0
             If RtnErr = False Then
@@ -250,7 +250,7 @@ Partial Public Class J07032F画
             J001104.Text = String.Format("{0:###,###,###,##0}", CDec(J001104.Text))
         End If
         J001204.Text = StrConv(J001204.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001204.Text) = False Then
+        If Decimal.TryParse(J001204.Text, Nothing) = False Then
             ' 数値でない場合
             J001204.Text = 0
             If RtnErr = False Then
@@ -262,7 +262,7 @@ Partial Public Class J07032F画
             J001204.Text = String.Format("{0:###,###,###,##0}", CDec(J001204.Text))
         End If
         J001404.Text = StrConv(J001404.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001404.Text) = False Then
+        If Decimal.TryParse(J001404.Text, Nothing) = False Then
             ' 数値でない場合
             J001404.Text = 0
             If RtnErr = False Then
@@ -274,7 +274,7 @@ Partial Public Class J07032F画
             J001404.Text = String.Format("{0:###,###,###,##0}", CDec(J001404.Text))
         End If
         J001504.Text = StrConv(J001504.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001504.Text) = False Then
+        If Decimal.TryParse(J001504.Text, Nothing) = False Then
             ' 数値でない場合
             J001504.Text = 0
             If RtnErr = False Then
@@ -286,7 +286,7 @@ Partial Public Class J07032F画
             J001504.Text = String.Format("{0:###,###,###,##0}", CDec(J001504.Text))
         End If
         J001605.Text = StrConv(J001605.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001605.Text) = False Then
+        If Decimal.TryParse(J001605.Text, Nothing) = False Then
             ' 数値でない場合
             J001605.Text = 0
             If RtnErr = False Then
@@ -298,7 +298,7 @@ Partial Public Class J07032F画
             J001605.Text = String.Format("{0:###,###,###,##0}", CDec(J001605.Text))
         End If
         J001105.Text = StrConv(J001105.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001105.Text) = False Then
+        If Decimal.TryParse(J001105.Text, Nothing) = False Then
             ' 数値でない場合
             J001105.Text = 0
             If RtnErr = False Then
@@ -310,7 +310,7 @@ Partial Public Class J07032F画
             J001105.Text = String.Format("{0:###,###,###,##0}", CDec(J001105.Text))
         End If
         J001205.Text = StrConv(J001205.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001205.Text) = False Then
+        If Decimal.TryParse(J001205.Text, Nothing) = False Then
             ' 数値でない場合
             J001205.Text = 0
             If RtnErr = False Then
@@ -322,7 +322,7 @@ Partial Public Class J07032F画
             J001205.Text = String.Format("{0:###,###,###,##0}", CDec(J001205.Text))
         End If
         J001405.Text = StrConv(J001405.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001405.Text) = False Then
+        If Decimal.TryParse(J001405.Text, Nothing) = False Then
             ' 数値でない場合
             J001405.Text = 0
             If RtnErr = False Then
@@ -334,7 +334,7 @@ Partial Public Class J07032F画
             J001405.Text = String.Format("{0:###,###,###,##0}", CDec(J001405.Text))
         End If
         J001505.Text = StrConv(J001505.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001505.Text) = False Then
+        If Decimal.TryParse(J001505.Text, Nothing) = False Then
             ' 数値でない場合
             J001505.Text = 0
             If RtnErr = False Then
@@ -346,7 +346,7 @@ Partial Public Class J07032F画
             J001505.Text = String.Format("{0:###,###,###,##0}", CDec(J001505.Text))
         End If
         J001606.Text = StrConv(J001606.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001606.Text) = False Then
+        If Decimal.TryParse(J001606.Text, Nothing) = False Then
             ' 数値でない場合
             J001606.Text = 0
             If RtnErr = False Then
@@ -358,7 +358,7 @@ Partial Public Class J07032F画
             J001606.Text = String.Format("{0:###,###,###,##0}", CDec(J001606.Text))
         End If
         J001106.Text = StrConv(J001106.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001106.Text) = False Then
+        If Decimal.TryParse(J001106.Text, Nothing) = False Then
             ' 数値でない場合
             J001106.Text = 0
             If RtnErr = False Then
@@ -370,7 +370,7 @@ Partial Public Class J07032F画
             J001106.Text = String.Format("{0:###,###,###,##0}", CDec(J001106.Text))
         End If
         J001206.Text = StrConv(J001206.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001206.Text) = False Then
+        If Decimal.TryParse(J001206.Text, Nothing) = False Then
             ' 数値でない場合
             J001206.Text = 0
             If RtnErr = False Then
@@ -382,7 +382,7 @@ Partial Public Class J07032F画
             J001206.Text = String.Format("{0:###,###,###,##0}", CDec(J001206.Text))
         End If
         J001406.Text = StrConv(J001406.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001406.Text) = False Then
+        If Decimal.TryParse(J001406.Text, Nothing) = False Then
             ' 数値でない場合
             J001406.Text = 0
             If RtnErr = False Then
@@ -394,7 +394,7 @@ Partial Public Class J07032F画
             J001406.Text = String.Format("{0:###,###,###,##0}", CDec(J001406.Text))
         End If
         J001506.Text = StrConv(J001506.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001506.Text) = False Then
+        If Decimal.TryParse(J001506.Text, Nothing) = False Then
             ' 数値でない場合
             J001506.Text = 0
             If RtnErr = False Then
@@ -406,7 +406,7 @@ Partial Public Class J07032F画
             J001506.Text = String.Format("{0:###,###,###,##0}", CDec(J001506.Text))
         End If
         J001607.Text = StrConv(J001607.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001607.Text) = False Then
+        If Decimal.TryParse(J001607.Text, Nothing) = False Then
             ' 数値でない場合
             J001607.Text = 0
             If RtnErr = False Then
@@ -418,7 +418,7 @@ Partial Public Class J07032F画
             J001607.Text = String.Format("{0:###,###,###,##0}", CDec(J001607.Text))
         End If
         J001107.Text = StrConv(J001107.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001107.Text) = False Then
+        If Decimal.TryParse(J001107.Text, Nothing) = False Then
             ' 数値でない場合
             J001107.Text = 0
             If RtnErr = False Then
@@ -430,7 +430,7 @@ Partial Public Class J07032F画
             J001107.Text = String.Format("{0:###,###,###,##0}", CDec(J001107.Text))
         End If
         J001207.Text = StrConv(J001207.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001207.Text) = False Then
+        If Decimal.TryParse(J001207.Text, Nothing) = False Then
             ' 数値でない場合
             J001207.Text = 0
             If RtnErr = False Then
@@ -442,7 +442,7 @@ Partial Public Class J07032F画
             J001207.Text = String.Format("{0:###,###,###,##0}", CDec(J001207.Text))
         End If
         J001407.Text = StrConv(J001407.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001407.Text) = False Then
+        If Decimal.TryParse(J001407.Text, Nothing) = False Then
             ' 数値でない場合
             J001407.Text = 0
             If RtnErr = False Then
@@ -454,7 +454,7 @@ Partial Public Class J07032F画
             J001407.Text = String.Format("{0:###,###,###,##0}", CDec(J001407.Text))
         End If
         J001507.Text = StrConv(J001507.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001507.Text) = False Then
+        If Decimal.TryParse(J001507.Text, Nothing) = False Then
             ' 数値でない場合
             J001507.Text = 0
             If RtnErr = False Then
@@ -466,7 +466,7 @@ Partial Public Class J07032F画
             J001507.Text = String.Format("{0:###,###,###,##0}", CDec(J001507.Text))
         End If
         J001608.Text = StrConv(J001608.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001608.Text) = False Then
+        If Decimal.TryParse(J001608.Text, Nothing) = False Then
             ' 数値でない場合
             J001608.Text = 0
             If RtnErr = False Then
@@ -478,7 +478,7 @@ Partial Public Class J07032F画
             J001608.Text = String.Format("{0:###,###,###,##0}", CDec(J001608.Text))
         End If
         J001108.Text = StrConv(J001108.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001108.Text) = False Then
+        If Decimal.TryParse(J001108.Text, Nothing) = False Then
             ' 数値でない場合
             J001108.Text = 0
             If RtnErr = False Then
@@ -490,7 +490,7 @@ Partial Public Class J07032F画
             J001108.Text = String.Format("{0:###,###,###,##0}", CDec(J001108.Text))
         End If
         J001208.Text = StrConv(J001208.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001208.Text) = False Then
+        If Decimal.TryParse(J001208.Text, Nothing) = False Then
             ' 数値でない場合
             J001208.Text = 0
             If RtnErr = False Then
@@ -502,7 +502,7 @@ Partial Public Class J07032F画
             J001208.Text = String.Format("{0:###,###,###,##0}", CDec(J001208.Text))
         End If
         J001408.Text = StrConv(J001408.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001408.Text) = False Then
+        If Decimal.TryParse(J001408.Text, Nothing) = False Then
             ' 数値でない場合
             J001408.Text = 0
             If RtnErr = False Then
@@ -514,7 +514,7 @@ Partial Public Class J07032F画
             J001408.Text = String.Format("{0:###,###,###,##0}", CDec(J001408.Text))
         End If
         J001508.Text = StrConv(J001508.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001508.Text) = False Then
+        If Decimal.TryParse(J001508.Text, Nothing) = False Then
             ' 数値でない場合
             J001508.Text = 0
             If RtnErr = False Then
@@ -526,7 +526,7 @@ Partial Public Class J07032F画
             J001508.Text = String.Format("{0:###,###,###,##0}", CDec(J001508.Text))
         End If
         J001609.Text = StrConv(J001609.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001609.Text) = False Then
+        If Decimal.TryParse(J001609.Text, Nothing) = False Then
             ' 数値でない場合
             J001609.Text = 0
             If RtnErr = False Then
@@ -538,7 +538,7 @@ Partial Public Class J07032F画
             J001609.Text = String.Format("{0:###,###,###,##0}", CDec(J001609.Text))
         End If
         J001109.Text = StrConv(J001109.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001109.Text) = False Then
+        If Decimal.TryParse(J001109.Text, Nothing) = False Then
             ' 数値でない場合
             J001109.Text = 0
             If RtnErr = False Then
@@ -550,7 +550,7 @@ Partial Public Class J07032F画
             J001109.Text = String.Format("{0:###,###,###,##0}", CDec(J001109.Text))
         End If
         J001209.Text = StrConv(J001209.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001209.Text) = False Then
+        If Decimal.TryParse(J001209.Text, Nothing) = False Then
             ' 数値でない場合
             J001209.Text = 0
             If RtnErr = False Then
@@ -562,7 +562,7 @@ Partial Public Class J07032F画
             J001209.Text = String.Format("{0:###,###,###,##0}", CDec(J001209.Text))
         End If
         J001409.Text = StrConv(J001409.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001409.Text) = False Then
+        If Decimal.TryParse(J001409.Text, Nothing) = False Then
             ' 数値でない場合
             J001409.Text = 0
             If RtnErr = False Then
@@ -574,7 +574,7 @@ Partial Public Class J07032F画
             J001409.Text = String.Format("{0:###,###,###,##0}", CDec(J001409.Text))
         End If
         J001509.Text = StrConv(J001509.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001509.Text) = False Then
+        If Decimal.TryParse(J001509.Text, Nothing) = False Then
             ' 数値でない場合
             J001509.Text = 0
             If RtnErr = False Then
@@ -591,7 +591,7 @@ Partial Public Class J07032F画
         ' mind before reordering blocks, because the order of the blocks is the order in which the
         ' user is sent to errors.
         J001110.Text = StrConv(J001110.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001110.Text) = False Then
+        If Decimal.TryParse(J001110.Text, Nothing) = False Then
             ' 数値でない場合
             J001110.Text = 0
             If RtnErr = False Then
@@ -603,7 +603,7 @@ Partial Public Class J07032F画
             J001110.Text = String.Format("{0:###,###,###,##0}", CDec(J001110.Text))
         End If
         J001210.Text = StrConv(J001210.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001210.Text) = False Then
+        If Decimal.TryParse(J001210.Text, Nothing) = False Then
             ' 数値でない場合
             J001210.Text = 0
             If RtnErr = False Then
@@ -615,7 +615,7 @@ Partial Public Class J07032F画
             J001210.Text = String.Format("{0:###,###,###,##0}", CDec(J001210.Text))
         End If
         J001410.Text = StrConv(J001410.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001410.Text) = False Then
+        If Decimal.TryParse(J001410.Text, Nothing) = False Then
             ' 数値でない場合
             J001410.Text = 0
             If RtnErr = False Then
@@ -627,7 +627,7 @@ Partial Public Class J07032F画
             J001410.Text = String.Format("{0:###,###,###,##0}", CDec(J001410.Text))
         End If
         J001510.Text = StrConv(J001510.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001510.Text) = False Then
+        If Decimal.TryParse(J001510.Text, Nothing) = False Then
             ' 数値でない場合
             J001510.Text = 0
             If RtnErr = False Then
@@ -639,7 +639,7 @@ Partial Public Class J07032F画
             J001510.Text = String.Format("{0:###,###,###,##0}", CDec(J001510.Text))
         End If
         J001610.Text = StrConv(J001610.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001610.Text) = False Then
+        If Decimal.TryParse(J001610.Text, Nothing) = False Then
             ' 数値でない場合
             J001610.Text = 0
             If RtnErr = False Then
@@ -651,7 +651,7 @@ Partial Public Class J07032F画
             J001610.Text = String.Format("{0:###,###,###,##0}", CDec(J001610.Text))
         End If
         J001111.Text = StrConv(J001111.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001111.Text) = False Then
+        If Decimal.TryParse(J001111.Text, Nothing) = False Then
             ' 数値でない場合
             J001111.Text = 0
             If RtnErr = False Then
@@ -663,7 +663,7 @@ Partial Public Class J07032F画
             J001111.Text = String.Format("{0:###,###,###,##0}", CDec(J001111.Text))
         End If
         J001211.Text = StrConv(J001211.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001211.Text) = False Then
+        If Decimal.TryParse(J001211.Text, Nothing) = False Then
             ' 数値でない場合
             J001211.Text = 0
             If RtnErr = False Then
@@ -675,7 +675,7 @@ Partial Public Class J07032F画
             J001211.Text = String.Format("{0:###,###,###,##0}", CDec(J001211.Text))
         End If
         J001411.Text = StrConv(J001411.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001411.Text) = False Then
+        If Decimal.TryParse(J001411.Text, Nothing) = False Then
             ' 数値でない場合
             J001411.Text = 0
             If RtnErr = False Then
@@ -687,7 +687,7 @@ Partial Public Class J07032F画
             J001411.Text = String.Format("{0:###,###,###,##0}", CDec(J001411.Text))
         End If
         J001511.Text = StrConv(J001511.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001511.Text) = False Then
+        If Decimal.TryParse(J001511.Text, Nothing) = False Then
             ' 数値でない場合
             J001511.Text = 0
             If RtnErr = False Then
@@ -699,7 +699,7 @@ Partial Public Class J07032F画
             J001511.Text = String.Format("{0:###,###,###,##0}", CDec(J001511.Text))
         End If
         J001611.Text = StrConv(J001611.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001611.Text) = False Then
+        If Decimal.TryParse(J001611.Text, Nothing) = False Then
             ' 数値でない場合
             J001611.Text = 0
             If RtnErr = False Then
@@ -711,7 +711,7 @@ Partial Public Class J07032F画
             J001611.Text = String.Format("{0:###,###,###,##0}", CDec(J001611.Text))
         End If
         J001112.Text = StrConv(J001112.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001112.Text) = False Then
+        If Decimal.TryParse(J001112.Text, Nothing) = False Then
             ' 数値でない場合
             J001112.Text = 0
             If RtnErr = False Then
@@ -723,7 +723,7 @@ Partial Public Class J07032F画
             J001112.Text = String.Format("{0:###,###,###,##0}", CDec(J001112.Text))
         End If
         J001212.Text = StrConv(J001212.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001212.Text) = False Then
+        If Decimal.TryParse(J001212.Text, Nothing) = False Then
             ' 数値でない場合
             J001212.Text = 0
             If RtnErr = False Then
@@ -735,7 +735,7 @@ Partial Public Class J07032F画
             J001212.Text = String.Format("{0:###,###,###,##0}", CDec(J001212.Text))
         End If
         J001412.Text = StrConv(J001412.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001412.Text) = False Then
+        If Decimal.TryParse(J001412.Text, Nothing) = False Then
             ' 数値でない場合
             J001412.Text = 0
             If RtnErr = False Then
@@ -747,7 +747,7 @@ Partial Public Class J07032F画
             J001412.Text = String.Format("{0:###,###,###,##0}", CDec(J001412.Text))
         End If
         J001512.Text = StrConv(J001512.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001512.Text) = False Then
+        If Decimal.TryParse(J001512.Text, Nothing) = False Then
             ' 数値でない場合
             J001512.Text = 0
             If RtnErr = False Then
@@ -759,7 +759,7 @@ Partial Public Class J07032F画
             J001512.Text = String.Format("{0:###,###,###,##0}", CDec(J001512.Text))
         End If
         J001612.Text = StrConv(J001612.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001612.Text) = False Then
+        If Decimal.TryParse(J001612.Text, Nothing) = False Then
             ' 数値でない場合
             J001612.Text = 0
             If RtnErr = False Then
@@ -771,7 +771,7 @@ Partial Public Class J07032F画
             J001612.Text = String.Format("{0:###,###,###,##0}", CDec(J001612.Text))
         End If
         J001113.Text = StrConv(J001113.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001113.Text) = False Then
+        If Decimal.TryParse(J001113.Text, Nothing) = False Then
             ' 数値でない場合
             J001113.Text = 0
             If RtnErr = False Then
@@ -783,7 +783,7 @@ Partial Public Class J07032F画
             J001113.Text = String.Format("{0:###,###,###,##0}", CDec(J001113.Text))
         End If
         J001213.Text = StrConv(J001213.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001213.Text) = False Then
+        If Decimal.TryParse(J001213.Text, Nothing) = False Then
             ' 数値でない場合
             J001213.Text = 0
             If RtnErr = False Then
@@ -795,7 +795,7 @@ Partial Public Class J07032F画
             J001213.Text = String.Format("{0:###,###,###,##0}", CDec(J001213.Text))
         End If
         J001413.Text = StrConv(J001413.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001413.Text) = False Then
+        If Decimal.TryParse(J001413.Text, Nothing) = False Then
             ' 数値でない場合
             J001413.Text = 0
             If RtnErr = False Then
@@ -807,7 +807,7 @@ Partial Public Class J07032F画
             J001413.Text = String.Format("{0:###,###,###,##0}", CDec(J001413.Text))
         End If
         J001513.Text = StrConv(J001513.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001513.Text) = False Then
+        If Decimal.TryParse(J001513.Text, Nothing) = False Then
             ' 数値でない場合
             J001513.Text = 0
             If RtnErr = False Then
@@ -819,7 +819,7 @@ Partial Public Class J07032F画
             J001513.Text = String.Format("{0:###,###,###,##0}", CDec(J001513.Text))
         End If
         J001613.Text = StrConv(J001613.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001613.Text) = False Then
+        If Decimal.TryParse(J001613.Text, Nothing) = False Then
             ' 数値でない場合
             J001613.Text = 0
             If RtnErr = False Then
@@ -831,7 +831,7 @@ Partial Public Class J07032F画
             J001613.Text = String.Format("{0:###,###,###,##0}", CDec(J001613.Text))
         End If
         J001114.Text = StrConv(J001114.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001114.Text) = False Then
+        If Decimal.TryParse(J001114.Text, Nothing) = False Then
             ' 数値でない場合
             J001114.Text = 0
             If RtnErr = False Then
@@ -843,7 +843,7 @@ Partial Public Class J07032F画
             J001114.Text = String.Format("{0:###,###,###,##0}", CDec(J001114.Text))
         End If
         J001214.Text = StrConv(J001214.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001214.Text) = False Then
+        If Decimal.TryParse(J001214.Text, Nothing) = False Then
             ' 数値でない場合
             J001214.Text = 0
             If RtnErr = False Then
@@ -855,7 +855,7 @@ Partial Public Class J07032F画
             J001214.Text = String.Format("{0:###,###,###,##0}", CDec(J001214.Text))
         End If
         J001414.Text = StrConv(J001414.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001414.Text) = False Then
+        If Decimal.TryParse(J001414.Text, Nothing) = False Then
             ' 数値でない場合
             J001414.Text = 0
             If RtnErr = False Then
@@ -867,7 +867,7 @@ Partial Public Class J07032F画
             J001414.Text = String.Format("{0:###,###,###,##0}", CDec(J001414.Text))
         End If
         J001514.Text = StrConv(J001514.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001514.Text) = False Then
+        If Decimal.TryParse(J001514.Text, Nothing) = False Then
             ' 数値でない場合
             J001514.Text = 0
             If RtnErr = False Then
@@ -879,7 +879,7 @@ Partial Public Class J07032F画
             J001514.Text = String.Format("{0:###,###,###,##0}", CDec(J001514.Text))
         End If
         J001614.Text = StrConv(J001614.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001614.Text) = False Then
+        If Decimal.TryParse(J001614.Text, Nothing) = False Then
             ' 数値でない場合
             J001614.Text = 0
             If RtnErr = False Then
@@ -891,7 +891,7 @@ Partial Public Class J07032F画
             J001614.Text = String.Format("{0:###,###,###,##0}", CDec(J001614.Text))
         End If
         J001115.Text = StrConv(J001115.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001115.Text) = False Then
+        If Decimal.TryParse(J001115.Text, Nothing) = False Then
             ' 数値でない場合
             J001115.Text = 0
             If RtnErr = False Then
@@ -903,7 +903,7 @@ Partial Public Class J07032F画
             J001115.Text = String.Format("{0:###,###,###,##0}", CDec(J001115.Text))
         End If
         J001215.Text = StrConv(J001215.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001215.Text) = False Then
+        If Decimal.TryParse(J001215.Text, Nothing) = False Then
             ' 数値でない場合
             J001215.Text = 0
             If RtnErr = False Then
@@ -915,7 +915,7 @@ Partial Public Class J07032F画
             J001215.Text = String.Format("{0:###,###,###,##0}", CDec(J001215.Text))
         End If
         J001415.Text = StrConv(J001415.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001415.Text) = False Then
+        If Decimal.TryParse(J001415.Text, Nothing) = False Then
             ' 数値でない場合
             J001415.Text = 0
             If RtnErr = False Then
@@ -927,7 +927,7 @@ Partial Public Class J07032F画
             J001415.Text = String.Format("{0:###,###,###,##0}", CDec(J001415.Text))
         End If
         J001515.Text = StrConv(J001515.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001515.Text) = False Then
+        If Decimal.TryParse(J001515.Text, Nothing) = False Then
             ' 数値でない場合
             J001515.Text = 0
             If RtnErr = False Then
@@ -939,7 +939,7 @@ Partial Public Class J07032F画
             J001515.Text = String.Format("{0:###,###,###,##0}", CDec(J001515.Text))
         End If
         J001615.Text = StrConv(J001615.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001615.Text) = False Then
+        If Decimal.TryParse(J001615.Text, Nothing) = False Then
             ' 数値でない場合
             J001615.Text = 0
             If RtnErr = False Then
@@ -951,7 +951,7 @@ Partial Public Class J07032F画
             J001615.Text = String.Format("{0:###,###,###,##0}", CDec(J001615.Text))
         End If
         J001116.Text = StrConv(J001116.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001116.Text) = False Then
+        If Decimal.TryParse(J001116.Text, Nothing) = False Then
             ' 数値でない場合
             J001116.Text = 0
             If RtnErr = False Then
@@ -963,7 +963,7 @@ Partial Public Class J07032F画
             J001116.Text = String.Format("{0:###,###,###,##0}", CDec(J001116.Text))
         End If
         J001216.Text = StrConv(J001216.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001216.Text) = False Then
+        If Decimal.TryParse(J001216.Text, Nothing) = False Then
             ' 数値でない場合
             J001216.Text = 0
             If RtnErr = False Then
@@ -975,7 +975,7 @@ Partial Public Class J07032F画
             J001216.Text = String.Format("{0:###,###,###,##0}", CDec(J001216.Text))
         End If
         J001416.Text = StrConv(J001416.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001416.Text) = False Then
+        If Decimal.TryParse(J001416.Text, Nothing) = False Then
             ' 数値でない場合
             J001416.Text = 0
             If RtnErr = False Then
@@ -987,7 +987,7 @@ Partial Public Class J07032F画
             J001416.Text = String.Format("{0:###,###,###,##0}", CDec(J001416.Text))
         End If
         J001516.Text = StrConv(J001516.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001516.Text) = False Then
+        If Decimal.TryParse(J001516.Text, Nothing) = False Then
             ' 数値でない場合
             J001516.Text = 0
             If RtnErr = False Then
@@ -999,7 +999,7 @@ Partial Public Class J07032F画
             J001516.Text = String.Format("{0:###,###,###,##0}", CDec(J001516.Text))
         End If
         J001616.Text = StrConv(J001616.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001616.Text) = False Then
+        If Decimal.TryParse(J001616.Text, Nothing) = False Then
             ' 数値でない場合
             J001616.Text = 0
             If RtnErr = False Then
@@ -1011,7 +1011,7 @@ Partial Public Class J07032F画
             J001616.Text = String.Format("{0:###,###,###,##0}", CDec(J001616.Text))
         End If
         J001117.Text = StrConv(J001117.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001117.Text) = False Then
+        If Decimal.TryParse(J001117.Text, Nothing) = False Then
             ' 数値でない場合
             J001117.Text = 0
             If RtnErr = False Then
@@ -1023,7 +1023,7 @@ Partial Public Class J07032F画
             J001117.Text = String.Format("{0:###,###,###,##0}", CDec(J001117.Text))
         End If
         J001217.Text = StrConv(J001217.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001217.Text) = False Then
+        If Decimal.TryParse(J001217.Text, Nothing) = False Then
             ' 数値でない場合
             J001217.Text = 0
             If RtnErr = False Then
@@ -1035,7 +1035,7 @@ Partial Public Class J07032F画
             J001217.Text = String.Format("{0:###,###,###,##0}", CDec(J001217.Text))
         End If
         J001417.Text = StrConv(J001417.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001417.Text) = False Then
+        If Decimal.TryParse(J001417.Text, Nothing) = False Then
             ' 数値でない場合
             J001417.Text = 0
             If RtnErr = False Then
@@ -1047,7 +1047,7 @@ Partial Public Class J07032F画
             J001417.Text = String.Format("{0:###,###,###,##0}", CDec(J001417.Text))
         End If
         J001517.Text = StrConv(J001517.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001517.Text) = False Then
+        If Decimal.TryParse(J001517.Text, Nothing) = False Then
             ' 数値でない場合
             J001517.Text = 0
             If RtnErr = False Then
@@ -1059,7 +1059,7 @@ Partial Public Class J07032F画
             J001517.Text = String.Format("{0:###,###,###,##0}", CDec(J001517.Text))
         End If
         J001617.Text = StrConv(J001617.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001617.Text) = False Then
+        If Decimal.TryParse(J001617.Text, Nothing) = False Then
             ' 数値でない場合
             J001617.Text = 0
             If RtnErr = False Then
@@ -1071,7 +1071,7 @@ Partial Public Class J07032F画
             J001617.Text = String.Format("{0:###,###,###,##0}", CDec(J001617.Text))
         End If
         J001118.Text = StrConv(J001118.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001118.Text) = False Then
+        If Decimal.TryParse(J001118.Text, Nothing) = False Then
             ' 数値でない場合
             J001118.Text = 0
             If RtnErr = False Then
@@ -1083,7 +1083,7 @@ Partial Public Class J07032F画
             J001118.Text = String.Format("{0:###,###,###,##0}", CDec(J001118.Text))
         End If
         J001218.Text = StrConv(J001218.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001218.Text) = False Then
+        If Decimal.TryParse(J001218.Text, Nothing) = False Then
             ' 数値でない場合
             J001218.Text = 0
             If RtnErr = False Then
@@ -1095,7 +1095,7 @@ Partial Public Class J07032F画
             J001218.Text = String.Format("{0:###,###,###,##0}", CDec(J001218.Text))
         End If
         J001418.Text = StrConv(J001418.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001418.Text) = False Then
+        If Decimal.TryParse(J001418.Text, Nothing) = False Then
             ' 数値でない場合
             J001418.Text = 0
             If RtnErr = False Then
@@ -1107,7 +1107,7 @@ Partial Public Class J07032F画
             J001418.Text = String.Format("{0:###,###,###,##0}", CDec(J001418.Text))
         End If
         J001518.Text = StrConv(J001518.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001518.Text) = False Then
+        If Decimal.TryParse(J001518.Text, Nothing) = False Then
             ' 数値でない場合
             J001518.Text = 0
             If RtnErr = False Then
@@ -1119,7 +1119,7 @@ Partial Public Class J07032F画
             J001518.Text = String.Format("{0:###,###,###,##0}", CDec(J001518.Text))
         End If
         J001618.Text = StrConv(J001618.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001618.Text) = False Then
+        If Decimal.TryParse(J001618.Text, Nothing) = False Then
             ' 数値でない場合
             J001618.Text = 0
             If RtnErr = False Then
@@ -1131,7 +1131,7 @@ Partial Public Class J07032F画
             J001618.Text = String.Format("{0:###,###,###,##0}", CDec(J001618.Text))
         End If
         J001119.Text = StrConv(J001119.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001119.Text) = False Then
+        If Decimal.TryParse(J001119.Text, Nothing) = False Then
             ' 数値でない場合
             J001119.Text = 0
             If RtnErr = False Then
@@ -1143,7 +1143,7 @@ Partial Public Class J07032F画
             J001119.Text = String.Format("{0:###,###,###,##0}", CDec(J001119.Text))
         End If
         J001219.Text = StrConv(J001219.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001219.Text) = False Then
+        If Decimal.TryParse(J001219.Text, Nothing) = False Then
             ' 数値でない場合
             J001219.Text = 0
             If RtnErr = False Then
@@ -1155,7 +1155,7 @@ Partial Public Class J07032F画
             J001219.Text = String.Format("{0:###,###,###,##0}", CDec(J001219.Text))
         End If
         J001419.Text = StrConv(J001419.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001419.Text) = False Then
+        If Decimal.TryParse(J001419.Text, Nothing) = False Then
             ' 数値でない場合
             J001419.Text = 0
             If RtnErr = False Then
@@ -1167,7 +1167,7 @@ Partial Public Class J07032F画
             J001419.Text = String.Format("{0:###,###,###,##0}", CDec(J001419.Text))
         End If
         J001519.Text = StrConv(J001519.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001519.Text) = False Then
+        If Decimal.TryParse(J001519.Text, Nothing) = False Then
             ' 数値でない場合
             J001519.Text = 0
             If RtnErr = False Then
@@ -1179,7 +1179,7 @@ Partial Public Class J07032F画
             J001519.Text = String.Format("{0:###,###,###,##0}", CDec(J001519.Text))
         End If
         J001120.Text = StrConv(J001120.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001120.Text) = False Then
+        If Decimal.TryParse(J001120.Text, Nothing) = False Then
             ' 数値でない場合
             J001120.Text = 0
             If RtnErr = False Then
@@ -1191,7 +1191,7 @@ Partial Public Class J07032F画
             J001120.Text = String.Format("{0:###,###,###,##0}", CDec(J001120.Text))
         End If
         J001220.Text = StrConv(J001220.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001220.Text) = False Then
+        If Decimal.TryParse(J001220.Text, Nothing) = False Then
             ' 数値でない場合
             J001220.Text = 0
             If RtnErr = False Then
@@ -1203,7 +1203,7 @@ Partial Public Class J07032F画
             J001220.Text = String.Format("{0:###,###,###,##0}", CDec(J001220.Text))
         End If
         J001420.Text = StrConv(J001420.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001420.Text) = False Then
+        If Decimal.TryParse(J001420.Text, Nothing) = False Then
             ' 数値でない場合
             J001420.Text = 0
             If RtnErr = False Then
@@ -1215,7 +1215,7 @@ Partial Public Class J07032F画
             J001420.Text = String.Format("{0:###,###,###,##0}", CDec(J001420.Text))
         End If
         J001520.Text = StrConv(J001520.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001520.Text) = False Then
+        If Decimal.TryParse(J001520.Text, Nothing) = False Then
             ' 数値でない場合
             J001520.Text = 0
             If RtnErr = False Then
@@ -1227,7 +1227,7 @@ Partial Public Class J07032F画
             J001520.Text = String.Format("{0:###,###,###,##0}", CDec(J001520.Text))
         End If
         J001121.Text = StrConv(J001121.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001121.Text) = False Then
+        If Decimal.TryParse(J001121.Text, Nothing) = False Then
             ' 数値でない場合
             J001121.Text = 0
             If RtnErr = False Then
@@ -1239,7 +1239,7 @@ Partial Public Class J07032F画
             J001121.Text = String.Format("{0:###,###,###,##0}", CDec(J001121.Text))
         End If
         J001221.Text = StrConv(J001221.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001221.Text) = False Then
+        If Decimal.TryParse(J001221.Text, Nothing) = False Then
             ' 数値でない場合
             J001221.Text = 0
             If RtnErr = False Then
@@ -1251,7 +1251,7 @@ Partial Public Class J07032F画
             J001221.Text = String.Format("{0:###,###,###,##0}", CDec(J001221.Text))
         End If
         J001421.Text = StrConv(J001421.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001421.Text) = False Then
+        If Decimal.TryParse(J001421.Text, Nothing) = False Then
             ' 数値でない場合
             J001421.Text = 0
             If RtnErr = False Then
@@ -1263,7 +1263,7 @@ Partial Public Class J07032F画
             J001421.Text = String.Format("{0:###,###,###,##0}", CDec(J001421.Text))
         End If
         J001521.Text = StrConv(J001521.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001521.Text) = False Then
+        If Decimal.TryParse(J001521.Text, Nothing) = False Then
             ' 数値でない場合
             J001521.Text = 0
             If RtnErr = False Then
@@ -1275,7 +1275,7 @@ Partial Public Class J07032F画
             J001521.Text = String.Format("{0:###,###,###,##0}", CDec(J001521.Text))
         End If
         J001122.Text = StrConv(J001122.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001122.Text) = False Then
+        If Decimal.TryParse(J001122.Text, Nothing) = False Then
             ' 数値でない場合
             J001122.Text = 0
             If RtnErr = False Then
@@ -1287,7 +1287,7 @@ Partial Public Class J07032F画
             J001122.Text = String.Format("{0:###,###,###,##0}", CDec(J001122.Text))
         End If
         J001222.Text = StrConv(J001222.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001222.Text) = False Then
+        If Decimal.TryParse(J001222.Text, Nothing) = False Then
             ' 数値でない場合
             J001222.Text = 0
             If RtnErr = False Then
@@ -1299,7 +1299,7 @@ Partial Public Class J07032F画
             J001222.Text = String.Format("{0:###,###,###,##0}", CDec(J001222.Text))
         End If
         J001422.Text = StrConv(J001422.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001422.Text) = False Then
+        If Decimal.TryParse(J001422.Text, Nothing) = False Then
             ' 数値でない場合
             J001422.Text = 0
             If RtnErr = False Then
@@ -1311,7 +1311,7 @@ Partial Public Class J07032F画
             J001422.Text = String.Format("{0:###,###,###,##0}", CDec(J001422.Text))
         End If
         J001522.Text = StrConv(J001522.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001522.Text) = False Then
+        If Decimal.TryParse(J001522.Text, Nothing) = False Then
             ' 数値でない場合
             J001522.Text = 0
             If RtnErr = False Then
@@ -1323,7 +1323,7 @@ Partial Public Class J07032F画
             J001522.Text = String.Format("{0:###,###,###,##0}", CDec(J001522.Text))
         End If
         J001123.Text = StrConv(J001123.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001123.Text) = False Then
+        If Decimal.TryParse(J001123.Text, Nothing) = False Then
             ' 数値でない場合
             J001123.Text = 0
             If RtnErr = False Then
@@ -1335,7 +1335,7 @@ Partial Public Class J07032F画
             J001123.Text = String.Format("{0:###,###,###,##0}", CDec(J001123.Text))
         End If
         J001223.Text = StrConv(J001223.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001223.Text) = False Then
+        If Decimal.TryParse(J001223.Text, Nothing) = False Then
             ' 数値でない場合
             J001223.Text = 0
             If RtnErr = False Then
@@ -1347,7 +1347,7 @@ Partial Public Class J07032F画
             J001223.Text = String.Format("{0:###,###,###,##0}", CDec(J001223.Text))
         End If
         J001423.Text = StrConv(J001423.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001423.Text) = False Then
+        If Decimal.TryParse(J001423.Text, Nothing) = False Then
             ' 数値でない場合
             J001423.Text = 0
             If RtnErr = False Then
@@ -1359,7 +1359,7 @@ Partial Public Class J07032F画
             J001423.Text = String.Format("{0:###,###,###,##0}", CDec(J001423.Text))
         End If
         J001523.Text = StrConv(J001523.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001523.Text) = False Then
+        If Decimal.TryParse(J001523.Text, Nothing) = False Then
             ' 数値でない場合
             J001523.Text = 0
             If RtnErr = False Then
@@ -1371,7 +1371,7 @@ Partial Public Class J07032F画
             J001523.Text = String.Format("{0:###,###,###,##0}", CDec(J001523.Text))
         End If
         J001124.Text = StrConv(J001124.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001124.Text) = False Then
+        If Decimal.TryParse(J001124.Text, Nothing) = False Then
             ' 数値でない場合
             J001124.Text = 0
             If RtnErr = False Then
@@ -1383,7 +1383,7 @@ Partial Public Class J07032F画
             J001124.Text = String.Format("{0:###,###,###,##0}", CDec(J001124.Text))
         End If
         J001224.Text = StrConv(J001224.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001224.Text) = False Then
+        If Decimal.TryParse(J001224.Text, Nothing) = False Then
             ' 数値でない場合
             J001224.Text = 0
             If RtnErr = False Then
@@ -1395,7 +1395,7 @@ Partial Public Class J07032F画
             J001224.Text = String.Format("{0:###,###,###,##0}", CDec(J001224.Text))
         End If
         J001424.Text = StrConv(J001424.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001424.Text) = False Then
+        If Decimal.TryParse(J001424.Text, Nothing) = False Then
             ' 数値でない場合
             J001424.Text = 0
             If RtnErr = False Then
@@ -1407,7 +1407,7 @@ Partial Public Class J07032F画
             J001424.Text = String.Format("{0:###,###,###,##0}", CDec(J001424.Text))
         End If
         J001524.Text = StrConv(J001524.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001524.Text) = False Then
+        If Decimal.TryParse(J001524.Text, Nothing) = False Then
             ' 数値でない場合
             J001524.Text = 0
             If RtnErr = False Then
@@ -1419,7 +1419,7 @@ Partial Public Class J07032F画
             J001524.Text = String.Format("{0:###,###,###,##0}", CDec(J001524.Text))
         End If
         J001125.Text = StrConv(J001125.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001125.Text) = False Then
+        If Decimal.TryParse(J001125.Text, Nothing) = False Then
             ' 数値でない場合
             J001125.Text = 0
             If RtnErr = False Then
@@ -1431,7 +1431,7 @@ Partial Public Class J07032F画
             J001125.Text = String.Format("{0:###,###,###,##0}", CDec(J001125.Text))
         End If
         J001225.Text = StrConv(J001225.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001225.Text) = False Then
+        If Decimal.TryParse(J001225.Text, Nothing) = False Then
             ' 数値でない場合
             J001225.Text = 0
             If RtnErr = False Then
@@ -1443,7 +1443,7 @@ Partial Public Class J07032F画
             J001225.Text = String.Format("{0:###,###,###,##0}", CDec(J001225.Text))
         End If
         J001425.Text = StrConv(J001425.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001425.Text) = False Then
+        If Decimal.TryParse(J001425.Text, Nothing) = False Then
             ' 数値でない場合
             J001425.Text = 0
             If RtnErr = False Then
@@ -1455,7 +1455,7 @@ Partial Public Class J07032F画
             J001425.Text = String.Format("{0:###,###,###,##0}", CDec(J001425.Text))
         End If
         J001525.Text = StrConv(J001525.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001525.Text) = False Then
+        If Decimal.TryParse(J001525.Text, Nothing) = False Then
             ' 数値でない場合
             J001525.Text = 0
             If RtnErr = False Then
@@ -1467,7 +1467,7 @@ Partial Public Class J07032F画
             J001525.Text = String.Format("{0:###,###,###,##0}", CDec(J001525.Text))
         End If
         J001126.Text = StrConv(J001126.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001126.Text) = False Then
+        If Decimal.TryParse(J001126.Text, Nothing) = False Then
             ' 数値でない場合
             J001126.Text = 0
             If RtnErr = False Then
@@ -1479,7 +1479,7 @@ Partial Public Class J07032F画
             J001126.Text = String.Format("{0:###,###,###,##0}", CDec(J001126.Text))
         End If
         J001226.Text = StrConv(J001226.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001226.Text) = False Then
+        If Decimal.TryParse(J001226.Text, Nothing) = False Then
             ' 数値でない場合
             J001226.Text = 0
             If RtnErr = False Then
@@ -1491,7 +1491,7 @@ Partial Public Class J07032F画
             J001226.Text = String.Format("{0:###,###,###,##0}", CDec(J001226.Text))
         End If
         J001426.Text = StrConv(J001426.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001426.Text) = False Then
+        If Decimal.TryParse(J001426.Text, Nothing) = False Then
             ' 数値でない場合
             J001426.Text = 0
             If RtnErr = False Then
@@ -1503,7 +1503,7 @@ Partial Public Class J07032F画
             J001426.Text = String.Format("{0:###,###,###,##0}", CDec(J001426.Text))
         End If
         J001526.Text = StrConv(J001526.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001526.Text) = False Then
+        If Decimal.TryParse(J001526.Text, Nothing) = False Then
             ' 数値でない場合
             J001526.Text = 0
             If RtnErr = False Then
@@ -1515,7 +1515,7 @@ Partial Public Class J07032F画
             J001526.Text = String.Format("{0:###,###,###,##0}", CDec(J001526.Text))
         End If
         J001127.Text = StrConv(J001127.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001127.Text) = False Then
+        If Decimal.TryParse(J001127.Text, Nothing) = False Then
             ' 数値でない場合
             J001127.Text = 0
             If RtnErr = False Then
@@ -1527,7 +1527,7 @@ Partial Public Class J07032F画
             J001127.Text = String.Format("{0:###,###,###,##0}", CDec(J001127.Text))
         End If
         J001227.Text = StrConv(J001227.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001227.Text) = False Then
+        If Decimal.TryParse(J001227.Text, Nothing) = False Then
             ' 数値でない場合
             J001227.Text = 0
             If RtnErr = False Then
@@ -1539,7 +1539,7 @@ Partial Public Class J07032F画
             J001227.Text = String.Format("{0:###,###,###,##0}", CDec(J001227.Text))
         End If
         J001427.Text = StrConv(J001427.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001427.Text) = False Then
+        If Decimal.TryParse(J001427.Text, Nothing) = False Then
             ' 数値でない場合
             J001427.Text = 0
             If RtnErr = False Then
@@ -1551,7 +1551,7 @@ Partial Public Class J07032F画
             J001427.Text = String.Format("{0:###,###,###,##0}", CDec(J001427.Text))
         End If
         J001527.Text = StrConv(J001527.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001527.Text) = False Then
+        If Decimal.TryParse(J001527.Text, Nothing) = False Then
             ' 数値でない場合
             J001527.Text = 0
             If RtnErr = False Then
@@ -1563,7 +1563,7 @@ Partial Public Class J07032F画
             J001527.Text = String.Format("{0:###,###,###,##0}", CDec(J001527.Text))
         End If
         J001128.Text = StrConv(J001128.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001128.Text) = False Then
+        If Decimal.TryParse(J001128.Text, Nothing) = False Then
             ' 数値でない場合
             J001128.Text = 0
             If RtnErr = False Then
@@ -1575,7 +1575,7 @@ Partial Public Class J07032F画
             J001128.Text = String.Format("{0:###,###,###,##0}", CDec(J001128.Text))
         End If
         J001228.Text = StrConv(J001228.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001228.Text) = False Then
+        If Decimal.TryParse(J001228.Text, Nothing) = False Then
             ' 数値でない場合
             J001228.Text = 0
             If RtnErr = False Then
@@ -1587,7 +1587,7 @@ Partial Public Class J07032F画
             J001228.Text = String.Format("{0:###,###,###,##0}", CDec(J001228.Text))
         End If
         J001428.Text = StrConv(J001428.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001428.Text) = False Then
+        If Decimal.TryParse(J001428.Text, Nothing) = False Then
             ' 数値でない場合
             J001428.Text = 0
             If RtnErr = False Then
@@ -1599,7 +1599,7 @@ Partial Public Class J07032F画
             J001428.Text = String.Format("{0:###,###,###,##0}", CDec(J001428.Text))
         End If
         J001528.Text = StrConv(J001528.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001528.Text) = False Then
+        If Decimal.TryParse(J001528.Text, Nothing) = False Then
             ' 数値でない場合
             J001528.Text = 0
             If RtnErr = False Then
@@ -1611,7 +1611,7 @@ Partial Public Class J07032F画
             J001528.Text = String.Format("{0:###,###,###,##0}", CDec(J001528.Text))
         End If
         J001129.Text = StrConv(J001129.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001129.Text) = False Then
+        If Decimal.TryParse(J001129.Text, Nothing) = False Then
             ' 数値でない場合
             J001129.Text = 0
             If RtnErr = False Then
@@ -1623,7 +1623,7 @@ Partial Public Class J07032F画
             J001129.Text = String.Format("{0:###,###,###,##0}", CDec(J001129.Text))
         End If
         J001229.Text = StrConv(J001229.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001229.Text) = False Then
+        If Decimal.TryParse(J001229.Text, Nothing) = False Then
             ' 数値でない場合
             J001229.Text = 0
             If RtnErr = False Then
@@ -1635,7 +1635,7 @@ Partial Public Class J07032F画
             J001229.Text = String.Format("{0:###,###,###,##0}", CDec(J001229.Text))
         End If
         J001429.Text = StrConv(J001429.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001429.Text) = False Then
+        If Decimal.TryParse(J001429.Text, Nothing) = False Then
             ' 数値でない場合
             J001429.Text = 0
             If RtnErr = False Then
@@ -1647,7 +1647,7 @@ Partial Public Class J07032F画
             J001429.Text = String.Format("{0:###,###,###,##0}", CDec(J001429.Text))
         End If
         J001529.Text = StrConv(J001529.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001529.Text) = False Then
+        If Decimal.TryParse(J001529.Text, Nothing) = False Then
             ' 数値でない場合
             J001529.Text = 0
             If RtnErr = False Then
@@ -1659,7 +1659,7 @@ Partial Public Class J07032F画
             J001529.Text = String.Format("{0:###,###,###,##0}", CDec(J001529.Text))
         End If
         J001130.Text = StrConv(J001130.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001130.Text) = False Then
+        If Decimal.TryParse(J001130.Text, Nothing) = False Then
             ' 数値でない場合
             J001130.Text = 0
             If RtnErr = False Then
@@ -1671,7 +1671,7 @@ Partial Public Class J07032F画
             J001130.Text = String.Format("{0:###,###,###,##0}", CDec(J001130.Text))
         End If
         J001230.Text = StrConv(J001230.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001230.Text) = False Then
+        If Decimal.TryParse(J001230.Text, Nothing) = False Then
             ' 数値でない場合
             J001230.Text = 0
             If RtnErr = False Then
@@ -1683,7 +1683,7 @@ Partial Public Class J07032F画
             J001230.Text = String.Format("{0:###,###,###,##0}", CDec(J001230.Text))
         End If
         J001430.Text = StrConv(J001430.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001430.Text) = False Then
+        If Decimal.TryParse(J001430.Text, Nothing) = False Then
             ' 数値でない場合
             J001430.Text = 0
             If RtnErr = False Then
@@ -1695,7 +1695,7 @@ Partial Public Class J07032F画
             J001430.Text = String.Format("{0:###,###,###,##0}", CDec(J001430.Text))
         End If
         J001530.Text = StrConv(J001530.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001530.Text) = False Then
+        If Decimal.TryParse(J001530.Text, Nothing) = False Then
             ' 数値でない場合
             J001530.Text = 0
             If RtnErr = False Then
@@ -1707,7 +1707,7 @@ Partial Public Class J07032F画
             J001530.Text = String.Format("{0:###,###,###,##0}", CDec(J001530.Text))
         End If
         J001131.Text = StrConv(J001131.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001131.Text) = False Then
+        If Decimal.TryParse(J001131.Text, Nothing) = False Then
             ' 数値でない場合
             J001131.Text = 0
             If RtnErr = False Then
@@ -1719,7 +1719,7 @@ Partial Public Class J07032F画
             J001131.Text = String.Format("{0:###,###,###,##0}", CDec(J001131.Text))
         End If
         J001231.Text = StrConv(J001231.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001231.Text) = False Then
+        If Decimal.TryParse(J001231.Text, Nothing) = False Then
             ' 数値でない場合
             J001231.Text = 0
             If RtnErr = False Then
@@ -1731,7 +1731,7 @@ Partial Public Class J07032F画
             J001231.Text = String.Format("{0:###,###,###,##0}", CDec(J001231.Text))
         End If
         J001431.Text = StrConv(J001431.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001431.Text) = False Then
+        If Decimal.TryParse(J001431.Text, Nothing) = False Then
             ' 数値でない場合
             J001431.Text = 0
             If RtnErr = False Then
@@ -1743,7 +1743,7 @@ Partial Public Class J07032F画
             J001431.Text = String.Format("{0:###,###,###,##0}", CDec(J001431.Text))
         End If
         J001531.Text = StrConv(J001531.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001531.Text) = False Then
+        If Decimal.TryParse(J001531.Text, Nothing) = False Then
             ' 数値でない場合
             J001531.Text = 0
             If RtnErr = False Then
@@ -1755,7 +1755,7 @@ Partial Public Class J07032F画
             J001531.Text = String.Format("{0:###,###,###,##0}", CDec(J001531.Text))
         End If
         J001132.Text = StrConv(J001132.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001132.Text) = False Then
+        If Decimal.TryParse(J001132.Text, Nothing) = False Then
             ' 数値でない場合
             J001132.Text = 0
             If RtnErr = False Then
@@ -1767,7 +1767,7 @@ Partial Public Class J07032F画
             J001132.Text = String.Format("{0:###,###,###,##0}", CDec(J001132.Text))
         End If
         J001232.Text = StrConv(J001232.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001232.Text) = False Then
+        If Decimal.TryParse(J001232.Text, Nothing) = False Then
             ' 数値でない場合
             J001232.Text = 0
             If RtnErr = False Then
@@ -1779,7 +1779,7 @@ Partial Public Class J07032F画
             J001232.Text = String.Format("{0:###,###,###,##0}", CDec(J001232.Text))
         End If
         J001432.Text = StrConv(J001432.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001432.Text) = False Then
+        If Decimal.TryParse(J001432.Text, Nothing) = False Then
             ' 数値でない場合
             J001432.Text = 0
             If RtnErr = False Then
@@ -1791,7 +1791,7 @@ Partial Public Class J07032F画
             J001432.Text = String.Format("{0:###,###,###,##0}", CDec(J001432.Text))
         End If
         J001532.Text = StrConv(J001532.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001532.Text) = False Then
+        If Decimal.TryParse(J001532.Text, Nothing) = False Then
             ' 数値でない場合
             J001532.Text = 0
             If RtnErr = False Then
@@ -1803,7 +1803,7 @@ Partial Public Class J07032F画
             J001532.Text = String.Format("{0:###,###,###,##0}", CDec(J001532.Text))
         End If
         J001133.Text = StrConv(J001133.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001133.Text) = False Then
+        If Decimal.TryParse(J001133.Text, Nothing) = False Then
             ' 数値でない場合
             J001133.Text = 0
             If RtnErr = False Then
@@ -1815,7 +1815,7 @@ Partial Public Class J07032F画
             J001133.Text = String.Format("{0:###,###,###,##0}", CDec(J001133.Text))
         End If
         J001233.Text = StrConv(J001233.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001233.Text) = False Then
+        If Decimal.TryParse(J001233.Text, Nothing) = False Then
             ' 数値でない場合
             J001233.Text = 0
             If RtnErr = False Then
@@ -1827,7 +1827,7 @@ Partial Public Class J07032F画
             J001233.Text = String.Format("{0:###,###,###,##0}", CDec(J001233.Text))
         End If
         J001433.Text = StrConv(J001433.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001433.Text) = False Then
+        If Decimal.TryParse(J001433.Text, Nothing) = False Then
             ' 数値でない場合
             J001433.Text = 0
             If RtnErr = False Then
@@ -1839,7 +1839,7 @@ Partial Public Class J07032F画
             J001433.Text = String.Format("{0:###,###,###,##0}", CDec(J001433.Text))
         End If
         J001533.Text = StrConv(J001533.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001533.Text) = False Then
+        If Decimal.TryParse(J001533.Text, Nothing) = False Then
             ' 数値でない場合
             J001533.Text = 0
             If RtnErr = False Then
@@ -1851,7 +1851,7 @@ Partial Public Class J07032F画
             J001533.Text = String.Format("{0:###,###,###,##0}", CDec(J001533.Text))
         End If
         J001134.Text = StrConv(J001134.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001134.Text) = False Then
+        If Decimal.TryParse(J001134.Text, Nothing) = False Then
             ' 数値でない場合
             J001134.Text = 0
             If RtnErr = False Then
@@ -1863,7 +1863,7 @@ Partial Public Class J07032F画
             J001134.Text = String.Format("{0:###,###,###,##0}", CDec(J001134.Text))
         End If
         J001234.Text = StrConv(J001234.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001234.Text) = False Then
+        If Decimal.TryParse(J001234.Text, Nothing) = False Then
             ' 数値でない場合
             J001234.Text = 0
             If RtnErr = False Then
@@ -1875,7 +1875,7 @@ Partial Public Class J07032F画
             J001234.Text = String.Format("{0:###,###,###,##0}", CDec(J001234.Text))
         End If
         J001434.Text = StrConv(J001434.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001434.Text) = False Then
+        If Decimal.TryParse(J001434.Text, Nothing) = False Then
             ' 数値でない場合
             J001434.Text = 0
             If RtnErr = False Then
@@ -1887,7 +1887,7 @@ Partial Public Class J07032F画
             J001434.Text = String.Format("{0:###,###,###,##0}", CDec(J001434.Text))
         End If
         J001534.Text = StrConv(J001534.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001534.Text) = False Then
+        If Decimal.TryParse(J001534.Text, Nothing) = False Then
             ' 数値でない場合
             J001534.Text = 0
             If RtnErr = False Then
@@ -1899,7 +1899,7 @@ Partial Public Class J07032F画
             J001534.Text = String.Format("{0:###,###,###,##0}", CDec(J001534.Text))
         End If
         J001135.Text = StrConv(J001135.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001135.Text) = False Then
+        If Decimal.TryParse(J001135.Text, Nothing) = False Then
             ' 数値でない場合
             J001135.Text = 0
             If RtnErr = False Then
@@ -1911,7 +1911,7 @@ Partial Public Class J07032F画
             J001135.Text = String.Format("{0:###,###,###,##0}", CDec(J001135.Text))
         End If
         J001235.Text = StrConv(J001235.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001235.Text) = False Then
+        If Decimal.TryParse(J001235.Text, Nothing) = False Then
             ' 数値でない場合
             J001235.Text = 0
             If RtnErr = False Then
@@ -1923,7 +1923,7 @@ Partial Public Class J07032F画
             J001235.Text = String.Format("{0:###,###,###,##0}", CDec(J001235.Text))
         End If
         J001435.Text = StrConv(J001435.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001435.Text) = False Then
+        If Decimal.TryParse(J001435.Text, Nothing) = False Then
             ' 数値でない場合
             J001435.Text = 0
             If RtnErr = False Then
@@ -1935,7 +1935,7 @@ Partial Public Class J07032F画
             J001435.Text = String.Format("{0:###,###,###,##0}", CDec(J001435.Text))
         End If
         J001535.Text = StrConv(J001535.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001535.Text) = False Then
+        If Decimal.TryParse(J001535.Text, Nothing) = False Then
             ' 数値でない場合
             J001535.Text = 0
             If RtnErr = False Then
@@ -1949,7 +1949,7 @@ Partial Public Class J07032F画
         ' This is the last group in the sequence. Its J001536 check is the last one that can set
         ' ErrFocus, so it gets focus only when every earlier field passed.
         J001136.Text = StrConv(J001136.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001136.Text) = False Then
+        If Decimal.TryParse(J001136.Text, Nothing) = False Then
             ' 数値でない場合
             J001136.Text = 0
             If RtnErr = False Then
@@ -1961,7 +1961,7 @@ Partial Public Class J07032F画
             J001136.Text = String.Format("{0:###,###,###,##0}", CDec(J001136.Text))
         End If
         J001236.Text = StrConv(J001236.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001236.Text) = False Then
+        If Decimal.TryParse(J001236.Text, Nothing) = False Then
             ' 数値でない場合
             J001236.Text = 0
             If RtnErr = False Then
@@ -1973,7 +1973,7 @@ Partial Public Class J07032F画
             J001236.Text = String.Format("{0:###,###,###,##0}", CDec(J001236.Text))
         End If
         J001436.Text = StrConv(J001436.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001436.Text) = False Then
+        If Decimal.TryParse(J001436.Text, Nothing) = False Then
             ' 数値でない場合
             J001436.Text = 0
             If RtnErr = False Then
@@ -1985,7 +1985,7 @@ Partial Public Class J07032F画
             J001436.Text = String.Format("{0:###,###,###,##0}", CDec(J001436.Text))
         End If
         J001536.Text = StrConv(J001536.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001536.Text) = False Then
+        If Decimal.TryParse(J001536.Text, Nothing) = False Then
             ' 数値でない場合
             J001536.Text = 0
             If RtnErr = False Then

@@ -19,14 +19,14 @@ Partial Public Class J07032画
         ' never Nothing when NextFlg is True.
         Dim FocusCtrl As TextBox = Nothing      'フォーカス設定対象のコントロール
 
-        ' Must run before IsNumeric so that full-width input such as "１２３" is seen as the digits
+        ' Must run before Decimal.TryParse so that full-width input such as "１２３" is seen as the digits
         ' "123" and passes. The narrowed text written here is always overwritten below, either by
         ' the formatted number or by "0".
         J0011.Text = StrConv(J0011.Text, VbStrConv.Narrow)          '半角変換
-        ' IsNumeric returns False for an empty string, so a blank box is treated as invalid and
+        ' Decimal.TryParse returns False for an empty string, so a blank box is treated as invalid and
         ' becomes 0 with the warning. It does accept text with thousands separators. A value
         ' already formatted by an earlier postback, such as "1,234,567", therefore passes again.
-        If IsNumeric(J0011.Text) = False Then
+        If Decimal.TryParse(J0011.Text, Nothing) = False Then
             ' The bad text is replaced rather than kept. After a failed check the user sees 0 in
             ' that box, not what they typed.
             J0011.Text = CStr(0)
@@ -45,7 +45,7 @@ Partial Public Class J07032画
             J0011.Text = String.Format("{0:###,###,###,##0}", CDec(J0011.Text))
         End If
         J0012.Text = StrConv(J0012.Text, VbStrConv.Narrow)          '半角変換
-        If IsNumeric(J0012.Text) = False Then
+        If Decimal.TryParse(J0012.Text, Nothing) = False Then
             J0012.Text = CStr(0)
             If NextFlg = False Then
                 NextFlg = True
@@ -55,7 +55,7 @@ Partial Public Class J07032画
             J0012.Text = String.Format("{0:###,###,###,##0}", CDec(J0012.Text))
         End If
         J0015.Text = StrConv(J0015.Text, VbStrConv.Narrow)          '半角変換
-        If IsNumeric(J0015.Text) = False Then
+        If Decimal.TryParse(J0015.Text, Nothing) = False Then
             J0015.Text = CStr(0)
             If NextFlg = False Then
                 NextFlg = True
@@ -65,7 +65,7 @@ Partial Public Class J07032画
             J0015.Text = String.Format("{0:###,###,###,##0}", CDec(J0015.Text))
         End If
         J0016.Text = StrConv(J0016.Text, VbStrConv.Narrow)          '半角変換
-        If IsNumeric(J0016.Text) = False Then
+        If Decimal.TryParse(J0016.Text, Nothing) = False Then
             J0016.Text = CStr(0)
             If NextFlg = False Then
                 NextFlg = True
@@ -75,7 +75,7 @@ Partial Public Class J07032画
             J0016.Text = String.Format("{0:###,###,###,##0}", CDec(J0016.Text))
         End If
         J0017.Text = StrConv(J0017.Text, VbStrConv.Narrow)          '半角変換
-        If IsNumeric(J0017.Text) = False Then
+        If Decimal.TryParse(J0017.Text, Nothing) = False Then
             J0017.Text = CStr(0)
             If NextFlg = False Then
                 NextFlg = True
@@ -85,7 +85,7 @@ Partial Public Class J07032画
             J0017.Text = String.Format("{0:###,###,###,##0}", CDec(J0017.Text))
         End If
         J0031.Text = StrConv(J0031.Text, VbStrConv.Narrow)          '半角変換
-        If IsNumeric(J0031.Text) = False Then
+        If Decimal.TryParse(J0031.Text, Nothing) = False Then
             J0031.Text = CStr(0)
             If NextFlg = False Then
                 NextFlg = True
@@ -95,7 +95,7 @@ Partial Public Class J07032画
             J0031.Text = String.Format("{0:###,###,###,##0}", CDec(J0031.Text))
         End If
         J0032.Text = StrConv(J0032.Text, VbStrConv.Narrow)          '半角変換
-        If IsNumeric(J0032.Text) = False Then
+        If Decimal.TryParse(J0032.Text, Nothing) = False Then
             J0032.Text = CStr(0)
             If NextFlg = False Then
                 NextFlg = True
@@ -105,7 +105,7 @@ Partial Public Class J07032画
             J0032.Text = String.Format("{0:###,###,###,##0}", CDec(J0032.Text))
         End If
         J0035.Text = StrConv(J0035.Text, VbStrConv.Narrow)          '半角変換
-        If IsNumeric(J0035.Text) = False Then
+        If Decimal.TryParse(J0035.Text, Nothing) = False Then
             J0035.Text = CStr(0)
             If NextFlg = False Then
                 NextFlg = True
@@ -115,7 +115,7 @@ Partial Public Class J07032画
             J0035.Text = String.Format("{0:###,###,###,##0}", CDec(J0035.Text))
         End If
         J0036.Text = StrConv(J0036.Text, VbStrConv.Narrow)          '半角変換
-        If IsNumeric(J0036.Text) = False Then
+        If Decimal.TryParse(J0036.Text, Nothing) = False Then
             J0036.Text = CStr(0)
             If NextFlg = False Then
                 NextFlg = True
@@ -125,7 +125,7 @@ Partial Public Class J07032画
             J0036.Text = String.Format("{0:###,###,###,##0}", CDec(J0036.Text))
         End If
         J0037.Text = StrConv(J0037.Text, VbStrConv.Narrow)          '半角変換
-        If IsNumeric(J0037.Text) = False Then
+        If Decimal.TryParse(J0037.Text, Nothing) = False Then
             J0037.Text = CStr(0)
             If NextFlg = False Then
                 NextFlg = True
@@ -135,7 +135,7 @@ Partial Public Class J07032画
             J0037.Text = String.Format("{0:###,###,###,##0}", CDec(J0037.Text))
         End If
         J0051.Text = StrConv(J0051.Text, VbStrConv.Narrow)          '半角変換
-        If IsNumeric(J0051.Text) = False Then
+        If Decimal.TryParse(J0051.Text, Nothing) = False Then
             J0051.Text = CStr(0)
             If NextFlg = False Then
                 NextFlg = True
@@ -145,7 +145,7 @@ Partial Public Class J07032画
             J0051.Text = String.Format("{0:###,###,###,##0}", CDec(J0051.Text))
         End If
         J0052.Text = StrConv(J0052.Text, VbStrConv.Narrow)          '半角変換
-        If IsNumeric(J0052.Text) = False Then
+        If Decimal.TryParse(J0052.Text, Nothing) = False Then
             J0052.Text = CStr(0)
             If NextFlg = False Then
                 NextFlg = True
@@ -155,7 +155,7 @@ Partial Public Class J07032画
             J0052.Text = String.Format("{0:###,###,###,##0}", CDec(J0052.Text))
         End If
         J0055.Text = StrConv(J0055.Text, VbStrConv.Narrow)          '半角変換
-        If IsNumeric(J0055.Text) = False Then
+        If Decimal.TryParse(J0055.Text, Nothing) = False Then
             J0055.Text = CStr(0)
             If NextFlg = False Then
                 NextFlg = True
@@ -165,7 +165,7 @@ Partial Public Class J07032画
             J0055.Text = String.Format("{0:###,###,###,##0}", CDec(J0055.Text))
         End If
         J0056.Text = StrConv(J0056.Text, VbStrConv.Narrow)          '半角変換
-        If IsNumeric(J0056.Text) = False Then
+        If Decimal.TryParse(J0056.Text, Nothing) = False Then
             J0056.Text = CStr(0)
             If NextFlg = False Then
                 NextFlg = True
@@ -175,7 +175,7 @@ Partial Public Class J07032画
             J0056.Text = String.Format("{0:###,###,###,##0}", CDec(J0056.Text))
         End If
         J0057.Text = StrConv(J0057.Text, VbStrConv.Narrow)          '半角変換
-        If IsNumeric(J0057.Text) = False Then
+        If Decimal.TryParse(J0057.Text, Nothing) = False Then
             J0057.Text = CStr(0)
             If NextFlg = False Then
                 NextFlg = True
@@ -185,7 +185,7 @@ Partial Public Class J07032画
             J0057.Text = String.Format("{0:###,###,###,##0}", CDec(J0057.Text))
         End If
         J0071.Text = StrConv(J0071.Text, VbStrConv.Narrow)          '半角変換
-        If IsNumeric(J0071.Text) = False Then
+        If Decimal.TryParse(J0071.Text, Nothing) = False Then
             J0071.Text = CStr(0)
             If NextFlg = False Then
                 NextFlg = True
@@ -195,7 +195,7 @@ Partial Public Class J07032画
             J0071.Text = String.Format("{0:###,###,###,##0}", CDec(J0071.Text))
         End If
         J0072.Text = StrConv(J0072.Text, VbStrConv.Narrow)          '半角変換
-        If IsNumeric(J0072.Text) = False Then
+        If Decimal.TryParse(J0072.Text, Nothing) = False Then
             J0072.Text = CStr(0)
             If NextFlg = False Then
                 NextFlg = True
@@ -205,7 +205,7 @@ Partial Public Class J07032画
             J0072.Text = String.Format("{0:###,###,###,##0}", CDec(J0072.Text))
         End If
         J0075.Text = StrConv(J0075.Text, VbStrConv.Narrow)          '半角変換
-        If IsNumeric(J0075.Text) = False Then
+        If Decimal.TryParse(J0075.Text, Nothing) = False Then
             J0075.Text = CStr(0)
             If NextFlg = False Then
                 NextFlg = True
@@ -215,7 +215,7 @@ Partial Public Class J07032画
             J0075.Text = String.Format("{0:###,###,###,##0}", CDec(J0075.Text))
         End If
         J0076.Text = StrConv(J0076.Text, VbStrConv.Narrow)          '半角変換
-        If IsNumeric(J0076.Text) = False Then
+        If Decimal.TryParse(J0076.Text, Nothing) = False Then
             J0076.Text = CStr(0)
             If NextFlg = False Then
                 NextFlg = True
@@ -225,7 +225,7 @@ Partial Public Class J07032画
             J0076.Text = String.Format("{0:###,###,###,##0}", CDec(J0076.Text))
         End If
         J0091.Text = StrConv(J0091.Text, VbStrConv.Narrow)          '半角変換
-        If IsNumeric(J0091.Text) = False Then
+        If Decimal.TryParse(J0091.Text, Nothing) = False Then
             J0091.Text = CStr(0)
             If NextFlg = False Then
                 NextFlg = True
@@ -235,7 +235,7 @@ Partial Public Class J07032画
             J0091.Text = String.Format("{0:###,###,###,##0}", CDec(J0091.Text))
         End If
         J0092.Text = StrConv(J0092.Text, VbStrConv.Narrow)          '半角変換
-        If IsNumeric(J0092.Text) = False Then
+        If Decimal.TryParse(J0092.Text, Nothing) = False Then
             J0092.Text = CStr(0)
             If NextFlg = False Then
                 NextFlg = True
@@ -245,7 +245,7 @@ Partial Public Class J07032画
             J0092.Text = String.Format("{0:###,###,###,##0}", CDec(J0092.Text))
         End If
         J0095.Text = StrConv(J0095.Text, VbStrConv.Narrow)          '半角変換
-        If IsNumeric(J0095.Text) = False Then
+        If Decimal.TryParse(J0095.Text, Nothing) = False Then
             J0095.Text = CStr(0)
             If NextFlg = False Then
                 NextFlg = True
@@ -255,7 +255,7 @@ Partial Public Class J07032画
             J0095.Text = String.Format("{0:###,###,###,##0}", CDec(J0095.Text))
         End If
         J0096.Text = StrConv(J0096.Text, VbStrConv.Narrow)          '半角変換
-        If IsNumeric(J0096.Text) = False Then
+        If Decimal.TryParse(J0096.Text, Nothing) = False Then
             J0096.Text = CStr(0)
             If NextFlg = False Then
                 NextFlg = True
@@ -265,7 +265,7 @@ Partial Public Class J07032画
             J0096.Text = String.Format("{0:###,###,###,##0}", CDec(J0096.Text))
         End If
         J0111.Text = StrConv(J0111.Text, VbStrConv.Narrow)          '半角変換
-        If IsNumeric(J0111.Text) = False Then
+        If Decimal.TryParse(J0111.Text, Nothing) = False Then
             J0111.Text = CStr(0)
             If NextFlg = False Then
                 NextFlg = True
@@ -275,7 +275,7 @@ Partial Public Class J07032画
             J0111.Text = String.Format("{0:###,###,###,##0}", CDec(J0111.Text))
         End If
         J0112.Text = StrConv(J0112.Text, VbStrConv.Narrow)          '半角変換
-        If IsNumeric(J0112.Text) = False Then
+        If Decimal.TryParse(J0112.Text, Nothing) = False Then
             J0112.Text = CStr(0)
             If NextFlg = False Then
                 NextFlg = True
@@ -285,7 +285,7 @@ Partial Public Class J07032画
             J0112.Text = String.Format("{0:###,###,###,##0}", CDec(J0112.Text))
         End If
         J0115.Text = StrConv(J0115.Text, VbStrConv.Narrow)          '半角変換
-        If IsNumeric(J0115.Text) = False Then
+        If Decimal.TryParse(J0115.Text, Nothing) = False Then
             J0115.Text = CStr(0)
             If NextFlg = False Then
                 NextFlg = True
@@ -295,7 +295,7 @@ Partial Public Class J07032画
             J0115.Text = String.Format("{0:###,###,###,##0}", CDec(J0115.Text))
         End If
         J0116.Text = StrConv(J0116.Text, VbStrConv.Narrow)          '半角変換
-        If IsNumeric(J0116.Text) = False Then
+        If Decimal.TryParse(J0116.Text, Nothing) = False Then
             J0116.Text = CStr(0)
             If NextFlg = False Then
                 NextFlg = True
@@ -305,7 +305,7 @@ Partial Public Class J07032画
             J0116.Text = String.Format("{0:###,###,###,##0}", CDec(J0116.Text))
         End If
         J0131.Text = StrConv(J0131.Text, VbStrConv.Narrow)          '半角変換
-        If IsNumeric(J0131.Text) = False Then
+        If Decimal.TryParse(J0131.Text, Nothing) = False Then
             J0131.Text = CStr(0)
             If NextFlg = False Then
                 NextFlg = True
@@ -315,7 +315,7 @@ Partial Public Class J07032画
             J0131.Text = String.Format("{0:###,###,###,##0}", CDec(J0131.Text))
         End If
         J0132.Text = StrConv(J0132.Text, VbStrConv.Narrow)          '半角変換
-        If IsNumeric(J0132.Text) = False Then
+        If Decimal.TryParse(J0132.Text, Nothing) = False Then
             J0132.Text = CStr(0)
             If NextFlg = False Then
                 NextFlg = True
@@ -325,7 +325,7 @@ Partial Public Class J07032画
             J0132.Text = String.Format("{0:###,###,###,##0}", CDec(J0132.Text))
         End If
         J0135.Text = StrConv(J0135.Text, VbStrConv.Narrow)          '半角変換
-        If IsNumeric(J0135.Text) = False Then
+        If Decimal.TryParse(J0135.Text, Nothing) = False Then
             J0135.Text = CStr(0)
             If NextFlg = False Then
                 NextFlg = True
@@ -335,7 +335,7 @@ Partial Public Class J07032画
             J0135.Text = String.Format("{0:###,###,###,##0}", CDec(J0135.Text))
         End If
         J0136.Text = StrConv(J0136.Text, VbStrConv.Narrow)          '半角変換
-        If IsNumeric(J0136.Text) = False Then
+        If Decimal.TryParse(J0136.Text, Nothing) = False Then
             J0136.Text = CStr(0)
             If NextFlg = False Then
                 NextFlg = True
@@ -345,7 +345,7 @@ Partial Public Class J07032画
             J0136.Text = String.Format("{0:###,###,###,##0}", CDec(J0136.Text))
         End If
         J0137.Text = StrConv(J0137.Text, VbStrConv.Narrow)          '半角変換
-        If IsNumeric(J0137.Text) = False Then
+        If Decimal.TryParse(J0137.Text, Nothing) = False Then
             J0137.Text = CStr(0)
             If NextFlg = False Then
                 NextFlg = True
@@ -355,7 +355,7 @@ Partial Public Class J07032画
             J0137.Text = String.Format("{0:###,###,###,##0}", CDec(J0137.Text))
         End If
         J0141.Text = StrConv(J0141.Text, VbStrConv.Narrow)          '半角変換
-        If IsNumeric(J0141.Text) = False Then
+        If Decimal.TryParse(J0141.Text, Nothing) = False Then
             J0141.Text = CStr(0)
             If NextFlg = False Then
                 NextFlg = True
@@ -365,7 +365,7 @@ Partial Public Class J07032画
             J0141.Text = String.Format("{0:###,###,###,##0}", CDec(J0141.Text))
         End If
         J0142.Text = StrConv(J0142.Text, VbStrConv.Narrow)          '半角変換
-        If IsNumeric(J0142.Text) = False Then
+        If Decimal.TryParse(J0142.Text, Nothing) = False Then
             J0142.Text = CStr(0)
             If NextFlg = False Then
                 NextFlg = True
@@ -375,7 +375,7 @@ Partial Public Class J07032画
             J0142.Text = String.Format("{0:###,###,###,##0}", CDec(J0142.Text))
         End If
         J0145.Text = StrConv(J0145.Text, VbStrConv.Narrow)          '半角変換
-        If IsNumeric(J0145.Text) = False Then
+        If Decimal.TryParse(J0145.Text, Nothing) = False Then
             J0145.Text = CStr(0)
             If NextFlg = False Then
                 NextFlg = True
@@ -385,7 +385,7 @@ Partial Public Class J07032画
             J0145.Text = String.Format("{0:###,###,###,##0}", CDec(J0145.Text))
         End If
         J0146.Text = StrConv(J0146.Text, VbStrConv.Narrow)          '半角変換
-        If IsNumeric(J0146.Text) = False Then
+        If Decimal.TryParse(J0146.Text, Nothing) = False Then
             J0146.Text = CStr(0)
             If NextFlg = False Then
                 NextFlg = True
@@ -395,7 +395,7 @@ Partial Public Class J07032画
             J0146.Text = String.Format("{0:###,###,###,##0}", CDec(J0146.Text))
         End If
         J0147.Text = StrConv(J0147.Text, VbStrConv.Narrow)          '半角変換
-        If IsNumeric(J0147.Text) = False Then
+        If Decimal.TryParse(J0147.Text, Nothing) = False Then
             J0147.Text = CStr(0)
             If NextFlg = False Then
                 NextFlg = True
@@ -405,7 +405,7 @@ Partial Public Class J07032画
             J0147.Text = String.Format("{0:###,###,###,##0}", CDec(J0147.Text))
         End If
         J0161.Text = StrConv(J0161.Text, VbStrConv.Narrow)          '半角変換
-        If IsNumeric(J0161.Text) = False Then
+        If Decimal.TryParse(J0161.Text, Nothing) = False Then
             J0161.Text = CStr(0)
             If NextFlg = False Then
                 NextFlg = True
@@ -415,7 +415,7 @@ Partial Public Class J07032画
             J0161.Text = String.Format("{0:###,###,###,##0}", CDec(J0161.Text))
         End If
         J0162.Text = StrConv(J0162.Text, VbStrConv.Narrow)          '半角変換
-        If IsNumeric(J0162.Text) = False Then
+        If Decimal.TryParse(J0162.Text, Nothing) = False Then
             J0162.Text = CStr(0)
             If NextFlg = False Then
                 NextFlg = True
@@ -425,7 +425,7 @@ Partial Public Class J07032画
             J0162.Text = String.Format("{0:###,###,###,##0}", CDec(J0162.Text))
         End If
         J0165.Text = StrConv(J0165.Text, VbStrConv.Narrow)          '半角変換
-        If IsNumeric(J0165.Text) = False Then
+        If Decimal.TryParse(J0165.Text, Nothing) = False Then
             J0165.Text = CStr(0)
             If NextFlg = False Then
                 NextFlg = True
@@ -435,7 +435,7 @@ Partial Public Class J07032画
             J0165.Text = String.Format("{0:###,###,###,##0}", CDec(J0165.Text))
         End If
         J0166.Text = StrConv(J0166.Text, VbStrConv.Narrow)          '半角変換
-        If IsNumeric(J0166.Text) = False Then
+        If Decimal.TryParse(J0166.Text, Nothing) = False Then
             J0166.Text = CStr(0)
             If NextFlg = False Then
                 NextFlg = True
@@ -445,7 +445,7 @@ Partial Public Class J07032画
             J0166.Text = String.Format("{0:###,###,###,##0}", CDec(J0166.Text))
         End If
         J0167.Text = StrConv(J0167.Text, VbStrConv.Narrow)          '半角変換
-        If IsNumeric(J0167.Text) = False Then
+        If Decimal.TryParse(J0167.Text, Nothing) = False Then
             J0167.Text = CStr(0)
             If NextFlg = False Then
                 NextFlg = True
@@ -455,7 +455,7 @@ Partial Public Class J07032画
             J0167.Text = String.Format("{0:###,###,###,##0}", CDec(J0167.Text))
         End If
         J0171.Text = StrConv(J0171.Text, VbStrConv.Narrow)          '半角変換
-        If IsNumeric(J0171.Text) = False Then
+        If Decimal.TryParse(J0171.Text, Nothing) = False Then
             J0171.Text = CStr(0)
             If NextFlg = False Then
                 NextFlg = True
@@ -465,7 +465,7 @@ Partial Public Class J07032画
             J0171.Text = String.Format("{0:###,###,###,##0}", CDec(J0171.Text))
         End If
         J0172.Text = StrConv(J0172.Text, VbStrConv.Narrow)          '半角変換
-        If IsNumeric(J0172.Text) = False Then
+        If Decimal.TryParse(J0172.Text, Nothing) = False Then
             J0172.Text = CStr(0)
             If NextFlg = False Then
                 NextFlg = True
@@ -475,7 +475,7 @@ Partial Public Class J07032画
             J0172.Text = String.Format("{0:###,###,###,##0}", CDec(J0172.Text))
         End If
         J0175.Text = StrConv(J0175.Text, VbStrConv.Narrow)          '半角変換
-        If IsNumeric(J0175.Text) = False Then
+        If Decimal.TryParse(J0175.Text, Nothing) = False Then
             J0175.Text = CStr(0)
             If NextFlg = False Then
                 NextFlg = True
@@ -485,7 +485,7 @@ Partial Public Class J07032画
             J0175.Text = String.Format("{0:###,###,###,##0}", CDec(J0175.Text))
         End If
         J0176.Text = StrConv(J0176.Text, VbStrConv.Narrow)          '半角変換
-        If IsNumeric(J0176.Text) = False Then
+        If Decimal.TryParse(J0176.Text, Nothing) = False Then
             J0176.Text = CStr(0)
             If NextFlg = False Then
                 NextFlg = True
@@ -495,7 +495,7 @@ Partial Public Class J07032画
             J0176.Text = String.Format("{0:###,###,###,##0}", CDec(J0176.Text))
         End If
         J0177.Text = StrConv(J0177.Text, VbStrConv.Narrow)          '半角変換
-        If IsNumeric(J0177.Text) = False Then
+        If Decimal.TryParse(J0177.Text, Nothing) = False Then
             J0177.Text = CStr(0)
             If NextFlg = False Then
                 NextFlg = True

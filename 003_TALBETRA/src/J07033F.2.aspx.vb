@@ -28,9 +28,9 @@ Partial Public Class J07033F画
         '               出動台数（鳥取県）
         J001101.Text = StrConv(J001101.Text, VbStrConv.Narrow)
         ' StrConv to Narrow runs before the test so that full-width digits, such as "１２３４", become
-        ' "1234" and pass IsNumeric. An empty box is not numeric, so leaving a box blank counts as
+        ' "1234" and pass Decimal.TryParse. An empty box is not numeric, so leaving a box blank counts as
         ' an error, and the box is reset to 0 like any other bad entry.
-        If Not IsNumeric(J001101.Text) Then
+        If Not Decimal.TryParse(J001101.Text, Nothing) Then
             ' Text is a String, so the Integer 0 is stored as "0". Whatever the user typed is
             ' dropped, and the box shows 0 when the page comes back. The box still counts toward
             ' the error even though it now holds a valid value.
@@ -46,7 +46,7 @@ Partial Public Class J07033F画
             ' 1234.6 is shown as "1,235". The "##0" tail shows zero as "0" rather than an empty
             ' string. Digits beyond the placeholders are still printed with grouping, so
             ' 12345678901 becomes "12,345,678,901". Decimal.Parse accepts group separators, so a
-            ' box that already shows "1,234" from an earlier round trip passes IsNumeric and is
+            ' box that already shows "1,234" from an earlier round trip passes Decimal.TryParse and is
             ' written back unchanged.
             J001101.Text = String.Format("{0:###,###,###,##0}", CDec(J001101.Text))
         End If
@@ -55,7 +55,7 @@ Partial Public Class J07033F画
         J001201.Text = StrConv(J001201.Text, VbStrConv.Narrow)
         ' Same rule as the box above. A bad entry here gets the focus only if the prefecture box
         ' was numeric.
-        If Not IsNumeric(J001201.Text) Then
+        If Not Decimal.TryParse(J001201.Text, Nothing) Then
             J001201.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -68,7 +68,7 @@ Partial Public Class J07033F画
         '               出動台数（米子市）
         J001401.Text = StrConv(J001401.Text, VbStrConv.Narrow)
         ' Same rule. For example, "12a" is not numeric, so the box becomes "0" and is flagged.
-        If Not IsNumeric(J001401.Text) Then
+        If Not Decimal.TryParse(J001401.Text, Nothing) Then
             J001401.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -82,7 +82,7 @@ Partial Public Class J07033F画
         J001501.Text = StrConv(J001501.Text, VbStrConv.Narrow)
         ' Same rule. A full-width "１，２３４" narrows to "1,234", which is numeric and is written back
         ' as "1,234".
-        If Not IsNumeric(J001501.Text) Then
+        If Not Decimal.TryParse(J001501.Text, Nothing) Then
             J001501.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -96,7 +96,7 @@ Partial Public Class J07033F画
         J001601.Text = StrConv(J001601.Text, VbStrConv.Narrow)
         ' Same rule. This is the last unit-count box, so a failure here wins the focus only when
         ' all four unit boxes before it passed.
-        If Not IsNumeric(J001601.Text) Then
+        If Not Decimal.TryParse(J001601.Text, Nothing) Then
             J001601.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -110,7 +110,7 @@ Partial Public Class J07033F画
         J001102.Text = StrConv(J001102.Text, VbStrConv.Narrow)
         ' The staff counts are checked after all five unit counts. A bad unit count therefore
         ' takes the focus ahead of any bad staff count.
-        If Not IsNumeric(J001102.Text) Then
+        If Not Decimal.TryParse(J001102.Text, Nothing) Then
             J001102.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -124,7 +124,7 @@ Partial Public Class J07033F画
         J001202.Text = StrConv(J001202.Text, VbStrConv.Narrow)
         ' Same rule. A value such as "-3" is numeric and is written back as "-3". The check tests
         ' for a number only, not for a count of zero or more.
-        If Not IsNumeric(J001202.Text) Then
+        If Not Decimal.TryParse(J001202.Text, Nothing) Then
             J001202.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -136,7 +136,7 @@ Partial Public Class J07033F画
 
         '               出動職員数（米子市）
         J001402.Text = StrConv(J001402.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001402.Text) Then
+        If Not Decimal.TryParse(J001402.Text, Nothing) Then
             J001402.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -148,7 +148,7 @@ Partial Public Class J07033F画
 
         '               出動職員数（松江市）
         J001502.Text = StrConv(J001502.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001502.Text) Then
+        If Not Decimal.TryParse(J001502.Text, Nothing) Then
             J001502.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -162,7 +162,7 @@ Partial Public Class J07033F画
         J001602.Text = StrConv(J001602.Text, VbStrConv.Narrow)
         ' Last staff box. The helicopter boxes below get the focus only if every unit and staff
         ' box passed.
-        If Not IsNumeric(J001602.Text) Then
+        If Not Decimal.TryParse(J001602.Text, Nothing) Then
             J001602.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -176,7 +176,7 @@ Partial Public Class J07033F画
         J001103.Text = StrConv(J001103.Text, VbStrConv.Narrow)
         ' The helicopter counts follow the same convert, test and format steps. Their place after
         ' the staff counts sets their focus priority.
-        If Not IsNumeric(J001103.Text) Then
+        If Not Decimal.TryParse(J001103.Text, Nothing) Then
             J001103.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -188,7 +188,7 @@ Partial Public Class J07033F画
 
         '               消防ヘリコプター（鳥取市）
         J001203.Text = StrConv(J001203.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001203.Text) Then
+        If Not Decimal.TryParse(J001203.Text, Nothing) Then
             J001203.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -200,7 +200,7 @@ Partial Public Class J07033F画
 
         '               消防ヘリコプター（米子市）
         J001403.Text = StrConv(J001403.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001403.Text) Then
+        If Not Decimal.TryParse(J001403.Text, Nothing) Then
             J001403.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -212,7 +212,7 @@ Partial Public Class J07033F画
 
         '               消防ヘリコプター（松江市）
         J001503.Text = StrConv(J001503.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001503.Text) Then
+        If Not Decimal.TryParse(J001503.Text, Nothing) Then
             J001503.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -226,7 +226,7 @@ Partial Public Class J07033F画
         J001603.Text = StrConv(J001603.Text, VbStrConv.Narrow)
         ' Last captioned box. The uncaptioned boxes below follow the same steps and come after all
         ' captioned ones in focus order.
-        If Not IsNumeric(J001603.Text) Then
+        If Not Decimal.TryParse(J001603.Text, Nothing) Then
             J001603.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -240,7 +240,7 @@ Partial Public Class J07033F画
         ' groups above. A failure in any of them gets the focus only if every box checked earlier
         ' was numeric.
         J001104.Text = StrConv(J001104.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001104.Text) Then
+        If Not Decimal.TryParse(J001104.Text, Nothing) Then
             J001104.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -251,7 +251,7 @@ Partial Public Class J07033F画
         End If
 
         J001204.Text = StrConv(J001204.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001204.Text) Then
+        If Not Decimal.TryParse(J001204.Text, Nothing) Then
             J001204.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -262,7 +262,7 @@ Partial Public Class J07033F画
         End If
 
         J001404.Text = StrConv(J001404.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001404.Text) Then
+        If Not Decimal.TryParse(J001404.Text, Nothing) Then
             J001404.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -273,7 +273,7 @@ Partial Public Class J07033F画
         End If
 
         J001504.Text = StrConv(J001504.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001504.Text) Then
+        If Not Decimal.TryParse(J001504.Text, Nothing) Then
             J001504.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -284,7 +284,7 @@ Partial Public Class J07033F画
         End If
 
         J001604.Text = StrConv(J001604.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001604.Text) Then
+        If Not Decimal.TryParse(J001604.Text, Nothing) Then
             J001604.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -297,7 +297,7 @@ Partial Public Class J07033F画
         ' Same steps as the group before. Each box is still rewritten here even when an earlier
         ' box has already failed, so the whole form comes back either as "0" or in grouped form.
         J001105.Text = StrConv(J001105.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001105.Text) Then
+        If Not Decimal.TryParse(J001105.Text, Nothing) Then
             J001105.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -308,7 +308,7 @@ Partial Public Class J07033F画
         End If
 
         J001205.Text = StrConv(J001205.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001205.Text) Then
+        If Not Decimal.TryParse(J001205.Text, Nothing) Then
             J001205.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -319,7 +319,7 @@ Partial Public Class J07033F画
         End If
 
         J001405.Text = StrConv(J001405.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001405.Text) Then
+        If Not Decimal.TryParse(J001405.Text, Nothing) Then
             J001405.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -330,7 +330,7 @@ Partial Public Class J07033F画
         End If
 
         J001505.Text = StrConv(J001505.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001505.Text) Then
+        If Not Decimal.TryParse(J001505.Text, Nothing) Then
             J001505.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -341,7 +341,7 @@ Partial Public Class J07033F画
         End If
 
         J001605.Text = StrConv(J001605.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001605.Text) Then
+        If Not Decimal.TryParse(J001605.Text, Nothing) Then
             J001605.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -352,9 +352,9 @@ Partial Public Class J07033F画
         End If
 
         ' Same steps. Fractions typed here are rounded on display. For example, "0.4" passes
-        ' IsNumeric and is shown as "0".
+        ' Decimal.TryParse and is shown as "0".
         J001106.Text = StrConv(J001106.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001106.Text) Then
+        If Not Decimal.TryParse(J001106.Text, Nothing) Then
             J001106.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -365,7 +365,7 @@ Partial Public Class J07033F画
         End If
 
         J001206.Text = StrConv(J001206.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001206.Text) Then
+        If Not Decimal.TryParse(J001206.Text, Nothing) Then
             J001206.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -376,7 +376,7 @@ Partial Public Class J07033F画
         End If
 
         J001406.Text = StrConv(J001406.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001406.Text) Then
+        If Not Decimal.TryParse(J001406.Text, Nothing) Then
             J001406.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -387,7 +387,7 @@ Partial Public Class J07033F画
         End If
 
         J001506.Text = StrConv(J001506.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001506.Text) Then
+        If Not Decimal.TryParse(J001506.Text, Nothing) Then
             J001506.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -398,7 +398,7 @@ Partial Public Class J07033F画
         End If
 
         J001606.Text = StrConv(J001606.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001606.Text) Then
+        If Not Decimal.TryParse(J001606.Text, Nothing) Then
             J001606.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -411,7 +411,7 @@ Partial Public Class J07033F画
         ' Same steps. A box is flagged only for non-numeric text, never for its size, so a large
         ' value such as "99999999" is kept and shown as "99,999,999".
         J001107.Text = StrConv(J001107.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001107.Text) Then
+        If Not Decimal.TryParse(J001107.Text, Nothing) Then
             J001107.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -422,7 +422,7 @@ Partial Public Class J07033F画
         End If
 
         J001207.Text = StrConv(J001207.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001207.Text) Then
+        If Not Decimal.TryParse(J001207.Text, Nothing) Then
             J001207.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -433,7 +433,7 @@ Partial Public Class J07033F画
         End If
 
         J001407.Text = StrConv(J001407.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001407.Text) Then
+        If Not Decimal.TryParse(J001407.Text, Nothing) Then
             J001407.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -444,7 +444,7 @@ Partial Public Class J07033F画
         End If
 
         J001507.Text = StrConv(J001507.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001507.Text) Then
+        If Not Decimal.TryParse(J001507.Text, Nothing) Then
             J001507.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -455,7 +455,7 @@ Partial Public Class J07033F画
         End If
 
         J001607.Text = StrConv(J001607.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001607.Text) Then
+        If Not Decimal.TryParse(J001607.Text, Nothing) Then
             J001607.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -469,7 +469,7 @@ Partial Public Class J07033F画
         ' their grouped form. They pass again on the next call because Decimal.Parse accepts the
         ' separators.
         J001108.Text = StrConv(J001108.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001108.Text) Then
+        If Not Decimal.TryParse(J001108.Text, Nothing) Then
             J001108.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -480,7 +480,7 @@ Partial Public Class J07033F画
         End If
 
         J001208.Text = StrConv(J001208.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001208.Text) Then
+        If Not Decimal.TryParse(J001208.Text, Nothing) Then
             J001208.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -491,7 +491,7 @@ Partial Public Class J07033F画
         End If
 
         J001408.Text = StrConv(J001408.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001408.Text) Then
+        If Not Decimal.TryParse(J001408.Text, Nothing) Then
             J001408.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -502,7 +502,7 @@ Partial Public Class J07033F画
         End If
 
         J001508.Text = StrConv(J001508.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001508.Text) Then
+        If Not Decimal.TryParse(J001508.Text, Nothing) Then
             J001508.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -513,7 +513,7 @@ Partial Public Class J07033F画
         End If
 
         J001608.Text = StrConv(J001608.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001608.Text) Then
+        If Not Decimal.TryParse(J001608.Text, Nothing) Then
             J001608.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -526,7 +526,7 @@ Partial Public Class J07033F画
         ' Same steps. Full-width digits are narrowed before the check, so "５" and "5" are treated
         ' the same.
         J001109.Text = StrConv(J001109.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001109.Text) Then
+        If Not Decimal.TryParse(J001109.Text, Nothing) Then
             J001109.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -537,7 +537,7 @@ Partial Public Class J07033F画
         End If
 
         J001209.Text = StrConv(J001209.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001209.Text) Then
+        If Not Decimal.TryParse(J001209.Text, Nothing) Then
             J001209.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -548,7 +548,7 @@ Partial Public Class J07033F画
         End If
 
         J001409.Text = StrConv(J001409.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001409.Text) Then
+        If Not Decimal.TryParse(J001409.Text, Nothing) Then
             J001409.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -559,7 +559,7 @@ Partial Public Class J07033F画
         End If
 
         J001509.Text = StrConv(J001509.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001509.Text) Then
+        If Not Decimal.TryParse(J001509.Text, Nothing) Then
             J001509.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -570,7 +570,7 @@ Partial Public Class J07033F画
         End If
 
         J001609.Text = StrConv(J001609.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001609.Text) Then
+        If Not Decimal.TryParse(J001609.Text, Nothing) Then
             J001609.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -582,7 +582,7 @@ Partial Public Class J07033F画
 
         ' Same steps. Blank boxes here are flagged as errors and reset to "0" like text entries.
         J001110.Text = StrConv(J001110.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001110.Text) Then
+        If Not Decimal.TryParse(J001110.Text, Nothing) Then
             J001110.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -593,7 +593,7 @@ Partial Public Class J07033F画
         End If
 
         J001210.Text = StrConv(J001210.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001210.Text) Then
+        If Not Decimal.TryParse(J001210.Text, Nothing) Then
             J001210.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -604,7 +604,7 @@ Partial Public Class J07033F画
         End If
 
         J001410.Text = StrConv(J001410.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001410.Text) Then
+        If Not Decimal.TryParse(J001410.Text, Nothing) Then
             J001410.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -615,7 +615,7 @@ Partial Public Class J07033F画
         End If
 
         J001510.Text = StrConv(J001510.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001510.Text) Then
+        If Not Decimal.TryParse(J001510.Text, Nothing) Then
             J001510.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -626,7 +626,7 @@ Partial Public Class J07033F画
         End If
 
         J001610.Text = StrConv(J001610.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001610.Text) Then
+        If Not Decimal.TryParse(J001610.Text, Nothing) Then
             J001610.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -638,7 +638,7 @@ Partial Public Class J07033F画
 
         ' Same steps and position rule. The first failing box in source order keeps the focus.
         J001111.Text = StrConv(J001111.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001111.Text) Then
+        If Not Decimal.TryParse(J001111.Text, Nothing) Then
             J001111.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -649,7 +649,7 @@ Partial Public Class J07033F画
         End If
 
         J001211.Text = StrConv(J001211.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001211.Text) Then
+        If Not Decimal.TryParse(J001211.Text, Nothing) Then
             J001211.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -660,7 +660,7 @@ Partial Public Class J07033F画
         End If
 
         J001411.Text = StrConv(J001411.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001411.Text) Then
+        If Not Decimal.TryParse(J001411.Text, Nothing) Then
             J001411.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -671,7 +671,7 @@ Partial Public Class J07033F画
         End If
 
         J001511.Text = StrConv(J001511.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001511.Text) Then
+        If Not Decimal.TryParse(J001511.Text, Nothing) Then
             J001511.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -682,7 +682,7 @@ Partial Public Class J07033F画
         End If
 
         J001611.Text = StrConv(J001611.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001611.Text) Then
+        If Not Decimal.TryParse(J001611.Text, Nothing) Then
             J001611.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -695,7 +695,7 @@ Partial Public Class J07033F画
         ' Same steps. Group separators come from the current culture for both Format and Parse, so
         ' the written form parses back to the same number.
         J001112.Text = StrConv(J001112.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001112.Text) Then
+        If Not Decimal.TryParse(J001112.Text, Nothing) Then
             J001112.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -706,7 +706,7 @@ Partial Public Class J07033F画
         End If
 
         J001212.Text = StrConv(J001212.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001212.Text) Then
+        If Not Decimal.TryParse(J001212.Text, Nothing) Then
             J001212.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -717,7 +717,7 @@ Partial Public Class J07033F画
         End If
 
         J001412.Text = StrConv(J001412.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001412.Text) Then
+        If Not Decimal.TryParse(J001412.Text, Nothing) Then
             J001412.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -728,7 +728,7 @@ Partial Public Class J07033F画
         End If
 
         J001512.Text = StrConv(J001512.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001512.Text) Then
+        If Not Decimal.TryParse(J001512.Text, Nothing) Then
             J001512.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -739,7 +739,7 @@ Partial Public Class J07033F画
         End If
 
         J001612.Text = StrConv(J001612.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001612.Text) Then
+        If Not Decimal.TryParse(J001612.Text, Nothing) Then
             J001612.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -752,7 +752,7 @@ Partial Public Class J07033F画
         ' Same steps. Each box is checked by itself, and no total or cross-box rule is applied
         ' here.
         J001113.Text = StrConv(J001113.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001113.Text) Then
+        If Not Decimal.TryParse(J001113.Text, Nothing) Then
             J001113.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -763,7 +763,7 @@ Partial Public Class J07033F画
         End If
 
         J001213.Text = StrConv(J001213.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001213.Text) Then
+        If Not Decimal.TryParse(J001213.Text, Nothing) Then
             J001213.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -774,7 +774,7 @@ Partial Public Class J07033F画
         End If
 
         J001413.Text = StrConv(J001413.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001413.Text) Then
+        If Not Decimal.TryParse(J001413.Text, Nothing) Then
             J001413.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -785,7 +785,7 @@ Partial Public Class J07033F画
         End If
 
         J001513.Text = StrConv(J001513.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001513.Text) Then
+        If Not Decimal.TryParse(J001513.Text, Nothing) Then
             J001513.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -796,7 +796,7 @@ Partial Public Class J07033F画
         End If
 
         J001613.Text = StrConv(J001613.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001613.Text) Then
+        If Not Decimal.TryParse(J001613.Text, Nothing) Then
             J001613.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -808,7 +808,7 @@ Partial Public Class J07033F画
 
         ' Same steps as the groups before.
         J001114.Text = StrConv(J001114.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001114.Text) Then
+        If Not Decimal.TryParse(J001114.Text, Nothing) Then
             J001114.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -819,7 +819,7 @@ Partial Public Class J07033F画
         End If
 
         J001214.Text = StrConv(J001214.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001214.Text) Then
+        If Not Decimal.TryParse(J001214.Text, Nothing) Then
             J001214.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -830,7 +830,7 @@ Partial Public Class J07033F画
         End If
 
         J001414.Text = StrConv(J001414.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001414.Text) Then
+        If Not Decimal.TryParse(J001414.Text, Nothing) Then
             J001414.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -841,7 +841,7 @@ Partial Public Class J07033F画
         End If
 
         J001514.Text = StrConv(J001514.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001514.Text) Then
+        If Not Decimal.TryParse(J001514.Text, Nothing) Then
             J001514.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -852,7 +852,7 @@ Partial Public Class J07033F画
         End If
 
         J001614.Text = StrConv(J001614.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001614.Text) Then
+        If Not Decimal.TryParse(J001614.Text, Nothing) Then
             J001614.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -864,7 +864,7 @@ Partial Public Class J07033F画
 
         ' Same steps. "0" is written back as "0" because of the "##0" tail of the pattern.
         J001115.Text = StrConv(J001115.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001115.Text) Then
+        If Not Decimal.TryParse(J001115.Text, Nothing) Then
             J001115.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -875,7 +875,7 @@ Partial Public Class J07033F画
         End If
 
         J001215.Text = StrConv(J001215.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001215.Text) Then
+        If Not Decimal.TryParse(J001215.Text, Nothing) Then
             J001215.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -886,7 +886,7 @@ Partial Public Class J07033F画
         End If
 
         J001415.Text = StrConv(J001415.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001415.Text) Then
+        If Not Decimal.TryParse(J001415.Text, Nothing) Then
             J001415.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -897,7 +897,7 @@ Partial Public Class J07033F画
         End If
 
         J001515.Text = StrConv(J001515.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001515.Text) Then
+        If Not Decimal.TryParse(J001515.Text, Nothing) Then
             J001515.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -908,7 +908,7 @@ Partial Public Class J07033F画
         End If
 
         J001615.Text = StrConv(J001615.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001615.Text) Then
+        If Not Decimal.TryParse(J001615.Text, Nothing) Then
             J001615.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -920,7 +920,7 @@ Partial Public Class J07033F画
 
         ' Same steps as the groups before.
         J001116.Text = StrConv(J001116.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001116.Text) Then
+        If Not Decimal.TryParse(J001116.Text, Nothing) Then
             J001116.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -931,7 +931,7 @@ Partial Public Class J07033F画
         End If
 
         J001216.Text = StrConv(J001216.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001216.Text) Then
+        If Not Decimal.TryParse(J001216.Text, Nothing) Then
             J001216.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -942,7 +942,7 @@ Partial Public Class J07033F画
         End If
 
         J001416.Text = StrConv(J001416.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001416.Text) Then
+        If Not Decimal.TryParse(J001416.Text, Nothing) Then
             J001416.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -953,7 +953,7 @@ Partial Public Class J07033F画
         End If
 
         J001516.Text = StrConv(J001516.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001516.Text) Then
+        If Not Decimal.TryParse(J001516.Text, Nothing) Then
             J001516.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -964,7 +964,7 @@ Partial Public Class J07033F画
         End If
 
         J001616.Text = StrConv(J001616.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001616.Text) Then
+        If Not Decimal.TryParse(J001616.Text, Nothing) Then
             J001616.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -977,7 +977,7 @@ Partial Public Class J07033F画
         ' Same steps. A bad box here gets the focus only if every box above, captioned or not,
         ' held a number.
         J001117.Text = StrConv(J001117.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001117.Text) Then
+        If Not Decimal.TryParse(J001117.Text, Nothing) Then
             J001117.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -988,7 +988,7 @@ Partial Public Class J07033F画
         End If
 
         J001217.Text = StrConv(J001217.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001217.Text) Then
+        If Not Decimal.TryParse(J001217.Text, Nothing) Then
             J001217.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -999,7 +999,7 @@ Partial Public Class J07033F画
         End If
 
         J001417.Text = StrConv(J001417.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001417.Text) Then
+        If Not Decimal.TryParse(J001417.Text, Nothing) Then
             J001417.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1010,7 +1010,7 @@ Partial Public Class J07033F画
         End If
 
         J001517.Text = StrConv(J001517.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001517.Text) Then
+        If Not Decimal.TryParse(J001517.Text, Nothing) Then
             J001517.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1021,7 +1021,7 @@ Partial Public Class J07033F画
         End If
 
         J001617.Text = StrConv(J001617.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001617.Text) Then
+        If Not Decimal.TryParse(J001617.Text, Nothing) Then
             J001617.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1033,7 +1033,7 @@ Partial Public Class J07033F画
 
         ' Same steps as the groups before.
         J001118.Text = StrConv(J001118.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001118.Text) Then
+        If Not Decimal.TryParse(J001118.Text, Nothing) Then
             J001118.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1044,7 +1044,7 @@ Partial Public Class J07033F画
         End If
 
         J001218.Text = StrConv(J001218.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001218.Text) Then
+        If Not Decimal.TryParse(J001218.Text, Nothing) Then
             J001218.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1055,7 +1055,7 @@ Partial Public Class J07033F画
         End If
 
         J001418.Text = StrConv(J001418.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001418.Text) Then
+        If Not Decimal.TryParse(J001418.Text, Nothing) Then
             J001418.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1066,7 +1066,7 @@ Partial Public Class J07033F画
         End If
 
         J001518.Text = StrConv(J001518.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001518.Text) Then
+        If Not Decimal.TryParse(J001518.Text, Nothing) Then
             J001518.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1077,7 +1077,7 @@ Partial Public Class J07033F画
         End If
 
         J001618.Text = StrConv(J001618.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001618.Text) Then
+        If Not Decimal.TryParse(J001618.Text, Nothing) Then
             J001618.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1089,7 +1089,7 @@ Partial Public Class J07033F画
 
         ' Same steps as the groups before.
         J001119.Text = StrConv(J001119.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001119.Text) Then
+        If Not Decimal.TryParse(J001119.Text, Nothing) Then
             J001119.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1100,7 +1100,7 @@ Partial Public Class J07033F画
         End If
 
         J001219.Text = StrConv(J001219.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001219.Text) Then
+        If Not Decimal.TryParse(J001219.Text, Nothing) Then
             J001219.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1111,7 +1111,7 @@ Partial Public Class J07033F画
         End If
 
         J001419.Text = StrConv(J001419.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001419.Text) Then
+        If Not Decimal.TryParse(J001419.Text, Nothing) Then
             J001419.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1122,7 +1122,7 @@ Partial Public Class J07033F画
         End If
 
         J001519.Text = StrConv(J001519.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001519.Text) Then
+        If Not Decimal.TryParse(J001519.Text, Nothing) Then
             J001519.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1135,7 +1135,7 @@ Partial Public Class J07033F画
         ' Each group from here on checks four boxes instead of five. The steps for each box are
         ' unchanged.
         J001120.Text = StrConv(J001120.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001120.Text) Then
+        If Not Decimal.TryParse(J001120.Text, Nothing) Then
             J001120.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1146,7 +1146,7 @@ Partial Public Class J07033F画
         End If
 
         J001220.Text = StrConv(J001220.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001220.Text) Then
+        If Not Decimal.TryParse(J001220.Text, Nothing) Then
             J001220.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1157,7 +1157,7 @@ Partial Public Class J07033F画
         End If
 
         J001420.Text = StrConv(J001420.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001420.Text) Then
+        If Not Decimal.TryParse(J001420.Text, Nothing) Then
             J001420.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1168,7 +1168,7 @@ Partial Public Class J07033F画
         End If
 
         J001520.Text = StrConv(J001520.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001520.Text) Then
+        If Not Decimal.TryParse(J001520.Text, Nothing) Then
             J001520.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1180,7 +1180,7 @@ Partial Public Class J07033F画
 
         ' Same four-box steps as the group before.
         J001121.Text = StrConv(J001121.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001121.Text) Then
+        If Not Decimal.TryParse(J001121.Text, Nothing) Then
             J001121.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1191,7 +1191,7 @@ Partial Public Class J07033F画
         End If
 
         J001221.Text = StrConv(J001221.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001221.Text) Then
+        If Not Decimal.TryParse(J001221.Text, Nothing) Then
             J001221.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1202,7 +1202,7 @@ Partial Public Class J07033F画
         End If
 
         J001421.Text = StrConv(J001421.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001421.Text) Then
+        If Not Decimal.TryParse(J001421.Text, Nothing) Then
             J001421.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1213,7 +1213,7 @@ Partial Public Class J07033F画
         End If
 
         J001521.Text = StrConv(J001521.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001521.Text) Then
+        If Not Decimal.TryParse(J001521.Text, Nothing) Then
             J001521.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1225,7 +1225,7 @@ Partial Public Class J07033F画
 
         ' Same four-box steps.
         J001122.Text = StrConv(J001122.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001122.Text) Then
+        If Not Decimal.TryParse(J001122.Text, Nothing) Then
             J001122.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1236,7 +1236,7 @@ Partial Public Class J07033F画
         End If
 
         J001222.Text = StrConv(J001222.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001222.Text) Then
+        If Not Decimal.TryParse(J001222.Text, Nothing) Then
             J001222.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1247,7 +1247,7 @@ Partial Public Class J07033F画
         End If
 
         J001422.Text = StrConv(J001422.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001422.Text) Then
+        If Not Decimal.TryParse(J001422.Text, Nothing) Then
             J001422.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1258,7 +1258,7 @@ Partial Public Class J07033F画
         End If
 
         J001522.Text = StrConv(J001522.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001522.Text) Then
+        If Not Decimal.TryParse(J001522.Text, Nothing) Then
             J001522.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1270,7 +1270,7 @@ Partial Public Class J07033F画
 
         ' Same four-box steps.
         J001123.Text = StrConv(J001123.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001123.Text) Then
+        If Not Decimal.TryParse(J001123.Text, Nothing) Then
             J001123.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1281,7 +1281,7 @@ Partial Public Class J07033F画
         End If
 
         J001223.Text = StrConv(J001223.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001223.Text) Then
+        If Not Decimal.TryParse(J001223.Text, Nothing) Then
             J001223.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1292,7 +1292,7 @@ Partial Public Class J07033F画
         End If
 
         J001423.Text = StrConv(J001423.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001423.Text) Then
+        If Not Decimal.TryParse(J001423.Text, Nothing) Then
             J001423.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1303,7 +1303,7 @@ Partial Public Class J07033F画
         End If
 
         J001523.Text = StrConv(J001523.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001523.Text) Then
+        If Not Decimal.TryParse(J001523.Text, Nothing) Then
             J001523.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1315,7 +1315,7 @@ Partial Public Class J07033F画
 
         ' Same four-box steps.
         J001124.Text = StrConv(J001124.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001124.Text) Then
+        If Not Decimal.TryParse(J001124.Text, Nothing) Then
             J001124.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1326,7 +1326,7 @@ Partial Public Class J07033F画
         End If
 
         J001224.Text = StrConv(J001224.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001224.Text) Then
+        If Not Decimal.TryParse(J001224.Text, Nothing) Then
             J001224.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1337,7 +1337,7 @@ Partial Public Class J07033F画
         End If
 
         J001424.Text = StrConv(J001424.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001424.Text) Then
+        If Not Decimal.TryParse(J001424.Text, Nothing) Then
             J001424.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1348,7 +1348,7 @@ Partial Public Class J07033F画
         End If
 
         J001524.Text = StrConv(J001524.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001524.Text) Then
+        If Not Decimal.TryParse(J001524.Text, Nothing) Then
             J001524.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1360,7 +1360,7 @@ Partial Public Class J07033F画
 
         ' Same four-box steps.
         J001125.Text = StrConv(J001125.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001125.Text) Then
+        If Not Decimal.TryParse(J001125.Text, Nothing) Then
             J001125.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1371,7 +1371,7 @@ Partial Public Class J07033F画
         End If
 
         J001225.Text = StrConv(J001225.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001225.Text) Then
+        If Not Decimal.TryParse(J001225.Text, Nothing) Then
             J001225.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1382,7 +1382,7 @@ Partial Public Class J07033F画
         End If
 
         J001425.Text = StrConv(J001425.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001425.Text) Then
+        If Not Decimal.TryParse(J001425.Text, Nothing) Then
             J001425.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1393,7 +1393,7 @@ Partial Public Class J07033F画
         End If
 
         J001525.Text = StrConv(J001525.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001525.Text) Then
+        If Not Decimal.TryParse(J001525.Text, Nothing) Then
             J001525.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1405,7 +1405,7 @@ Partial Public Class J07033F画
 
         ' Same four-box steps.
         J001126.Text = StrConv(J001126.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001126.Text) Then
+        If Not Decimal.TryParse(J001126.Text, Nothing) Then
             J001126.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1416,7 +1416,7 @@ Partial Public Class J07033F画
         End If
 
         J001226.Text = StrConv(J001226.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001226.Text) Then
+        If Not Decimal.TryParse(J001226.Text, Nothing) Then
             J001226.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1427,7 +1427,7 @@ Partial Public Class J07033F画
         End If
 
         J001426.Text = StrConv(J001426.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001426.Text) Then
+        If Not Decimal.TryParse(J001426.Text, Nothing) Then
             J001426.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1438,7 +1438,7 @@ Partial Public Class J07033F画
         End If
 
         J001526.Text = StrConv(J001526.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001526.Text) Then
+        If Not Decimal.TryParse(J001526.Text, Nothing) Then
             J001526.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1450,7 +1450,7 @@ Partial Public Class J07033F画
 
         ' Same four-box steps.
         J001127.Text = StrConv(J001127.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001127.Text) Then
+        If Not Decimal.TryParse(J001127.Text, Nothing) Then
             J001127.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1461,7 +1461,7 @@ Partial Public Class J07033F画
         End If
 
         J001227.Text = StrConv(J001227.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001227.Text) Then
+        If Not Decimal.TryParse(J001227.Text, Nothing) Then
             J001227.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1472,7 +1472,7 @@ Partial Public Class J07033F画
         End If
 
         J001427.Text = StrConv(J001427.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001427.Text) Then
+        If Not Decimal.TryParse(J001427.Text, Nothing) Then
             J001427.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1483,7 +1483,7 @@ Partial Public Class J07033F画
         End If
 
         J001527.Text = StrConv(J001527.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001527.Text) Then
+        If Not Decimal.TryParse(J001527.Text, Nothing) Then
             J001527.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1495,7 +1495,7 @@ Partial Public Class J07033F画
 
         ' Same four-box steps.
         J001128.Text = StrConv(J001128.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001128.Text) Then
+        If Not Decimal.TryParse(J001128.Text, Nothing) Then
             J001128.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1506,7 +1506,7 @@ Partial Public Class J07033F画
         End If
 
         J001228.Text = StrConv(J001228.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001228.Text) Then
+        If Not Decimal.TryParse(J001228.Text, Nothing) Then
             J001228.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1517,7 +1517,7 @@ Partial Public Class J07033F画
         End If
 
         J001428.Text = StrConv(J001428.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001428.Text) Then
+        If Not Decimal.TryParse(J001428.Text, Nothing) Then
             J001428.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1528,7 +1528,7 @@ Partial Public Class J07033F画
         End If
 
         J001528.Text = StrConv(J001528.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001528.Text) Then
+        If Not Decimal.TryParse(J001528.Text, Nothing) Then
             J001528.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1540,7 +1540,7 @@ Partial Public Class J07033F画
 
         ' Same four-box steps.
         J001129.Text = StrConv(J001129.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001129.Text) Then
+        If Not Decimal.TryParse(J001129.Text, Nothing) Then
             J001129.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1551,7 +1551,7 @@ Partial Public Class J07033F画
         End If
 
         J001229.Text = StrConv(J001229.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001229.Text) Then
+        If Not Decimal.TryParse(J001229.Text, Nothing) Then
             J001229.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1562,7 +1562,7 @@ Partial Public Class J07033F画
         End If
 
         J001429.Text = StrConv(J001429.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001429.Text) Then
+        If Not Decimal.TryParse(J001429.Text, Nothing) Then
             J001429.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1573,7 +1573,7 @@ Partial Public Class J07033F画
         End If
 
         J001529.Text = StrConv(J001529.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001529.Text) Then
+        If Not Decimal.TryParse(J001529.Text, Nothing) Then
             J001529.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1585,7 +1585,7 @@ Partial Public Class J07033F画
 
         ' Same four-box steps.
         J001130.Text = StrConv(J001130.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001130.Text) Then
+        If Not Decimal.TryParse(J001130.Text, Nothing) Then
             J001130.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1596,7 +1596,7 @@ Partial Public Class J07033F画
         End If
 
         J001230.Text = StrConv(J001230.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001230.Text) Then
+        If Not Decimal.TryParse(J001230.Text, Nothing) Then
             J001230.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1607,7 +1607,7 @@ Partial Public Class J07033F画
         End If
 
         J001430.Text = StrConv(J001430.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001430.Text) Then
+        If Not Decimal.TryParse(J001430.Text, Nothing) Then
             J001430.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1618,7 +1618,7 @@ Partial Public Class J07033F画
         End If
 
         J001530.Text = StrConv(J001530.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001530.Text) Then
+        If Not Decimal.TryParse(J001530.Text, Nothing) Then
             J001530.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1630,7 +1630,7 @@ Partial Public Class J07033F画
 
         ' Same four-box steps.
         J001131.Text = StrConv(J001131.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001131.Text) Then
+        If Not Decimal.TryParse(J001131.Text, Nothing) Then
             J001131.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1641,7 +1641,7 @@ Partial Public Class J07033F画
         End If
 
         J001231.Text = StrConv(J001231.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001231.Text) Then
+        If Not Decimal.TryParse(J001231.Text, Nothing) Then
             J001231.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1652,7 +1652,7 @@ Partial Public Class J07033F画
         End If
 
         J001431.Text = StrConv(J001431.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001431.Text) Then
+        If Not Decimal.TryParse(J001431.Text, Nothing) Then
             J001431.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1663,7 +1663,7 @@ Partial Public Class J07033F画
         End If
 
         J001531.Text = StrConv(J001531.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001531.Text) Then
+        If Not Decimal.TryParse(J001531.Text, Nothing) Then
             J001531.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1675,7 +1675,7 @@ Partial Public Class J07033F画
 
         ' Same four-box steps.
         J001132.Text = StrConv(J001132.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001132.Text) Then
+        If Not Decimal.TryParse(J001132.Text, Nothing) Then
             J001132.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1686,7 +1686,7 @@ Partial Public Class J07033F画
         End If
 
         J001232.Text = StrConv(J001232.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001232.Text) Then
+        If Not Decimal.TryParse(J001232.Text, Nothing) Then
             J001232.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1697,7 +1697,7 @@ Partial Public Class J07033F画
         End If
 
         J001432.Text = StrConv(J001432.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001432.Text) Then
+        If Not Decimal.TryParse(J001432.Text, Nothing) Then
             J001432.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1708,7 +1708,7 @@ Partial Public Class J07033F画
         End If
 
         J001532.Text = StrConv(J001532.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001532.Text) Then
+        If Not Decimal.TryParse(J001532.Text, Nothing) Then
             J001532.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1720,7 +1720,7 @@ Partial Public Class J07033F画
 
         ' Same four-box steps.
         J001133.Text = StrConv(J001133.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001133.Text) Then
+        If Not Decimal.TryParse(J001133.Text, Nothing) Then
             J001133.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1731,7 +1731,7 @@ Partial Public Class J07033F画
         End If
 
         J001233.Text = StrConv(J001233.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001233.Text) Then
+        If Not Decimal.TryParse(J001233.Text, Nothing) Then
             J001233.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1742,7 +1742,7 @@ Partial Public Class J07033F画
         End If
 
         J001433.Text = StrConv(J001433.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001433.Text) Then
+        If Not Decimal.TryParse(J001433.Text, Nothing) Then
             J001433.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1753,7 +1753,7 @@ Partial Public Class J07033F画
         End If
 
         J001533.Text = StrConv(J001533.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001533.Text) Then
+        If Not Decimal.TryParse(J001533.Text, Nothing) Then
             J001533.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1765,7 +1765,7 @@ Partial Public Class J07033F画
 
         ' Same four-box steps.
         J001134.Text = StrConv(J001134.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001134.Text) Then
+        If Not Decimal.TryParse(J001134.Text, Nothing) Then
             J001134.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1776,7 +1776,7 @@ Partial Public Class J07033F画
         End If
 
         J001234.Text = StrConv(J001234.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001234.Text) Then
+        If Not Decimal.TryParse(J001234.Text, Nothing) Then
             J001234.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1787,7 +1787,7 @@ Partial Public Class J07033F画
         End If
 
         J001434.Text = StrConv(J001434.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001434.Text) Then
+        If Not Decimal.TryParse(J001434.Text, Nothing) Then
             J001434.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1798,7 +1798,7 @@ Partial Public Class J07033F画
         End If
 
         J001534.Text = StrConv(J001534.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001534.Text) Then
+        If Not Decimal.TryParse(J001534.Text, Nothing) Then
             J001534.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1810,7 +1810,7 @@ Partial Public Class J07033F画
 
         ' Same four-box steps.
         J001135.Text = StrConv(J001135.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001135.Text) Then
+        If Not Decimal.TryParse(J001135.Text, Nothing) Then
             J001135.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1821,7 +1821,7 @@ Partial Public Class J07033F画
         End If
 
         J001235.Text = StrConv(J001235.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001235.Text) Then
+        If Not Decimal.TryParse(J001235.Text, Nothing) Then
             J001235.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1832,7 +1832,7 @@ Partial Public Class J07033F画
         End If
 
         J001435.Text = StrConv(J001435.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001435.Text) Then
+        If Not Decimal.TryParse(J001435.Text, Nothing) Then
             J001435.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1843,7 +1843,7 @@ Partial Public Class J07033F画
         End If
 
         J001535.Text = StrConv(J001535.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001535.Text) Then
+        If Not Decimal.TryParse(J001535.Text, Nothing) Then
             J001535.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1855,7 +1855,7 @@ Partial Public Class J07033F画
 
         ' Last group. Any box here gets the focus only when every box checked before it passed.
         J001136.Text = StrConv(J001136.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001136.Text) Then
+        If Not Decimal.TryParse(J001136.Text, Nothing) Then
             J001136.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1866,7 +1866,7 @@ Partial Public Class J07033F画
         End If
 
         J001236.Text = StrConv(J001236.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001236.Text) Then
+        If Not Decimal.TryParse(J001236.Text, Nothing) Then
             J001236.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1877,7 +1877,7 @@ Partial Public Class J07033F画
         End If
 
         J001436.Text = StrConv(J001436.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001436.Text) Then
+        If Not Decimal.TryParse(J001436.Text, Nothing) Then
             J001436.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -1889,7 +1889,7 @@ Partial Public Class J07033F画
 
         ' Final box checked. If it is the only failure, it receives the focus.
         J001536.Text = StrConv(J001536.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J001536.Text) Then
+        If Not Decimal.TryParse(J001536.Text, Nothing) Then
             J001536.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True

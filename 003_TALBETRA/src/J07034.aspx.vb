@@ -26,7 +26,7 @@ Partial Public Class J07034画
         ' The narrowing above must run before this test, or full-width digits such as １２３ would
         ' fail and be reset to 0. An empty box is not numeric, so leaving a box blank counts as an
         ' error and the box is set to 0.
-        If IsNumeric(J0011.Text) = False Then
+        If Decimal.TryParse(J0011.Text, Nothing) = False Then
             ' The Integer 0 is converted implicitly and stored as the text "0". The box keeps this
             ' value even after the error message, so the user sees 0 rather than what they typed.
             J0011.Text = 0
@@ -49,7 +49,7 @@ Partial Public Class J07034画
         ' The same four steps as J0011 repeat for every remaining box. Moving a block changes
         ' which box receives focus when several are wrong.
         J0012.Text = StrConv(J0012.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0012.Text) = False Then
+        If Decimal.TryParse(J0012.Text, Nothing) = False Then
             J0012.Text = 0
             '繰り返し行時の必須チェック有りのフラグ と 入力箇所が見つからない
             If blnHissu = False Then
@@ -60,7 +60,7 @@ Partial Public Class J07034画
             J0012.Text = String.Format("{0:###,###,###,##0}", CDec(J0012.Text))
         End If
         J0015.Text = StrConv(J0015.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0015.Text) = False Then
+        If Decimal.TryParse(J0015.Text, Nothing) = False Then
             J0015.Text = 0
             '繰り返し行時の必須チェック有りのフラグ と 入力箇所が見つからない
             If blnHissu = False Then
@@ -71,7 +71,7 @@ Partial Public Class J07034画
             J0015.Text = String.Format("{0:###,###,###,##0}", CDec(J0015.Text))
         End If
         J0016.Text = StrConv(J0016.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0016.Text) = False Then
+        If Decimal.TryParse(J0016.Text, Nothing) = False Then
             J0016.Text = 0
             '繰り返し行時の必須チェック有りのフラグ と 入力箇所が見つからない
             If blnHissu = False Then
@@ -82,7 +82,7 @@ Partial Public Class J07034画
             J0016.Text = String.Format("{0:###,###,###,##0}", CDec(J0016.Text))
         End If
         J0017.Text = StrConv(J0017.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0017.Text) = False Then
+        If Decimal.TryParse(J0017.Text, Nothing) = False Then
             J0017.Text = 0
             '繰り返し行時の必須チェック有りのフラグ と 入力箇所が見つからない
             If blnHissu = False Then
@@ -95,7 +95,7 @@ Partial Public Class J07034画
         ' The 003 group is checked after the whole 001 group. A failure here takes focus only if
         ' no box in the 001 group failed.
         J0031.Text = StrConv(J0031.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0031.Text) = False Then
+        If Decimal.TryParse(J0031.Text, Nothing) = False Then
             J0031.Text = 0
             '繰り返し行時の必須チェック有りのフラグ と 入力箇所が見つからない
             If blnHissu = False Then
@@ -106,7 +106,7 @@ Partial Public Class J07034画
             J0031.Text = String.Format("{0:###,###,###,##0}", CDec(J0031.Text))
         End If
         J0032.Text = StrConv(J0032.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0032.Text) = False Then
+        If Decimal.TryParse(J0032.Text, Nothing) = False Then
             J0032.Text = 0
             '繰り返し行時の必須チェック有りのフラグ と 入力箇所が見つからない
             If blnHissu = False Then
@@ -117,7 +117,7 @@ Partial Public Class J07034画
             J0032.Text = String.Format("{0:###,###,###,##0}", CDec(J0032.Text))
         End If
         J0035.Text = StrConv(J0035.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0035.Text) = False Then
+        If Decimal.TryParse(J0035.Text, Nothing) = False Then
             J0035.Text = 0
             '繰り返し行時の必須チェック有りのフラグ と 入力箇所が見つからない
             If blnHissu = False Then
@@ -128,7 +128,7 @@ Partial Public Class J07034画
             J0035.Text = String.Format("{0:###,###,###,##0}", CDec(J0035.Text))
         End If
         J0036.Text = StrConv(J0036.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0036.Text) = False Then
+        If Decimal.TryParse(J0036.Text, Nothing) = False Then
             J0036.Text = 0
             '繰り返し行時の必須チェック有りのフラグ と 入力箇所が見つからない
             If blnHissu = False Then
@@ -139,7 +139,7 @@ Partial Public Class J07034画
             J0036.Text = String.Format("{0:###,###,###,##0}", CDec(J0036.Text))
         End If
         J0037.Text = StrConv(J0037.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0037.Text) = False Then
+        If Decimal.TryParse(J0037.Text, Nothing) = False Then
             J0037.Text = 0
             '繰り返し行時の必須チェック有りのフラグ と 入力箇所が見つからない
             If blnHissu = False Then
@@ -152,7 +152,7 @@ Partial Public Class J07034画
         ' Boxes in the 005 group are checked after the 001 and 003 groups, so they receive focus
         ' only when none of those boxes failed.
         J0051.Text = StrConv(J0051.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0051.Text) = False Then
+        If Decimal.TryParse(J0051.Text, Nothing) = False Then
             J0051.Text = 0
             '繰り返し行時の必須チェック有りのフラグ と 入力箇所が見つからない
             If blnHissu = False Then
@@ -163,7 +163,7 @@ Partial Public Class J07034画
             J0051.Text = String.Format("{0:###,###,###,##0}", CDec(J0051.Text))
         End If
         J0052.Text = StrConv(J0052.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0052.Text) = False Then
+        If Decimal.TryParse(J0052.Text, Nothing) = False Then
             J0052.Text = 0
             '繰り返し行時の必須チェック有りのフラグ と 入力箇所が見つからない
             If blnHissu = False Then
@@ -174,7 +174,7 @@ Partial Public Class J07034画
             J0052.Text = String.Format("{0:###,###,###,##0}", CDec(J0052.Text))
         End If
         J0055.Text = StrConv(J0055.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0055.Text) = False Then
+        If Decimal.TryParse(J0055.Text, Nothing) = False Then
             J0055.Text = 0
             '繰り返し行時の必須チェック有りのフラグ と 入力箇所が見つからない
             If blnHissu = False Then
@@ -185,7 +185,7 @@ Partial Public Class J07034画
             J0055.Text = String.Format("{0:###,###,###,##0}", CDec(J0055.Text))
         End If
         J0056.Text = StrConv(J0056.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0056.Text) = False Then
+        If Decimal.TryParse(J0056.Text, Nothing) = False Then
             J0056.Text = 0
             '繰り返し行時の必須チェック有りのフラグ と 入力箇所が見つからない
             If blnHissu = False Then
@@ -196,7 +196,7 @@ Partial Public Class J07034画
             J0056.Text = String.Format("{0:###,###,###,##0}", CDec(J0056.Text))
         End If
         J0057.Text = StrConv(J0057.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0057.Text) = False Then
+        If Decimal.TryParse(J0057.Text, Nothing) = False Then
             J0057.Text = 0
             '繰り返し行時の必須チェック有りのフラグ と 入力箇所が見つからない
             If blnHissu = False Then
@@ -208,7 +208,7 @@ Partial Public Class J07034画
         End If
         ' The 007 group has no box ending in 7. The next block moves straight to the 009 group.
         J0071.Text = StrConv(J0071.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0071.Text) = False Then
+        If Decimal.TryParse(J0071.Text, Nothing) = False Then
             J0071.Text = 0
             '繰り返し行時の必須チェック有りのフラグ と 入力箇所が見つからない
             If blnHissu = False Then
@@ -219,7 +219,7 @@ Partial Public Class J07034画
             J0071.Text = String.Format("{0:###,###,###,##0}", CDec(J0071.Text))
         End If
         J0072.Text = StrConv(J0072.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0072.Text) = False Then
+        If Decimal.TryParse(J0072.Text, Nothing) = False Then
             J0072.Text = 0
             '繰り返し行時の必須チェック有りのフラグ と 入力箇所が見つからない
             If blnHissu = False Then
@@ -230,7 +230,7 @@ Partial Public Class J07034画
             J0072.Text = String.Format("{0:###,###,###,##0}", CDec(J0072.Text))
         End If
         J0075.Text = StrConv(J0075.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0075.Text) = False Then
+        If Decimal.TryParse(J0075.Text, Nothing) = False Then
             J0075.Text = 0
             '繰り返し行時の必須チェック有りのフラグ と 入力箇所が見つからない
             If blnHissu = False Then
@@ -241,7 +241,7 @@ Partial Public Class J07034画
             J0075.Text = String.Format("{0:###,###,###,##0}", CDec(J0075.Text))
         End If
         J0076.Text = StrConv(J0076.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0076.Text) = False Then
+        If Decimal.TryParse(J0076.Text, Nothing) = False Then
             J0076.Text = 0
             '繰り返し行時の必須チェック有りのフラグ と 入力箇所が見つからない
             If blnHissu = False Then
@@ -253,7 +253,7 @@ Partial Public Class J07034画
         End If
         ' The 009 group also stops at 6, like the 007 and 011 groups.
         J0091.Text = StrConv(J0091.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0091.Text) = False Then
+        If Decimal.TryParse(J0091.Text, Nothing) = False Then
             J0091.Text = 0
             '繰り返し行時の必須チェック有りのフラグ と 入力箇所が見つからない
             If blnHissu = False Then
@@ -264,7 +264,7 @@ Partial Public Class J07034画
             J0091.Text = String.Format("{0:###,###,###,##0}", CDec(J0091.Text))
         End If
         J0092.Text = StrConv(J0092.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0092.Text) = False Then
+        If Decimal.TryParse(J0092.Text, Nothing) = False Then
             J0092.Text = 0
             '繰り返し行時の必須チェック有りのフラグ と 入力箇所が見つからない
             If blnHissu = False Then
@@ -275,7 +275,7 @@ Partial Public Class J07034画
             J0092.Text = String.Format("{0:###,###,###,##0}", CDec(J0092.Text))
         End If
         J0095.Text = StrConv(J0095.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0095.Text) = False Then
+        If Decimal.TryParse(J0095.Text, Nothing) = False Then
             J0095.Text = 0
             '繰り返し行時の必須チェック有りのフラグ と 入力箇所が見つからない
             If blnHissu = False Then
@@ -286,7 +286,7 @@ Partial Public Class J07034画
             J0095.Text = String.Format("{0:###,###,###,##0}", CDec(J0095.Text))
         End If
         J0096.Text = StrConv(J0096.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0096.Text) = False Then
+        If Decimal.TryParse(J0096.Text, Nothing) = False Then
             J0096.Text = 0
             '繰り返し行時の必須チェック有りのフラグ と 入力箇所が見つからない
             If blnHissu = False Then
@@ -297,7 +297,7 @@ Partial Public Class J07034画
             J0096.Text = String.Format("{0:###,###,###,##0}", CDec(J0096.Text))
         End If
         J0111.Text = StrConv(J0111.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0111.Text) = False Then
+        If Decimal.TryParse(J0111.Text, Nothing) = False Then
             J0111.Text = 0
             '繰り返し行時の必須チェック有りのフラグ と 入力箇所が見つからない
             If blnHissu = False Then
@@ -308,7 +308,7 @@ Partial Public Class J07034画
             J0111.Text = String.Format("{0:###,###,###,##0}", CDec(J0111.Text))
         End If
         J0112.Text = StrConv(J0112.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0112.Text) = False Then
+        If Decimal.TryParse(J0112.Text, Nothing) = False Then
             J0112.Text = 0
             '繰り返し行時の必須チェック有りのフラグ と 入力箇所が見つからない
             If blnHissu = False Then
@@ -319,7 +319,7 @@ Partial Public Class J07034画
             J0112.Text = String.Format("{0:###,###,###,##0}", CDec(J0112.Text))
         End If
         J0115.Text = StrConv(J0115.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0115.Text) = False Then
+        If Decimal.TryParse(J0115.Text, Nothing) = False Then
             J0115.Text = 0
             '繰り返し行時の必須チェック有りのフラグ と 入力箇所が見つからない
             If blnHissu = False Then
@@ -330,7 +330,7 @@ Partial Public Class J07034画
             J0115.Text = String.Format("{0:###,###,###,##0}", CDec(J0115.Text))
         End If
         J0116.Text = StrConv(J0116.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0116.Text) = False Then
+        If Decimal.TryParse(J0116.Text, Nothing) = False Then
             J0116.Text = 0
             '繰り返し行時の必須チェック有りのフラグ と 入力箇所が見つからない
             If blnHissu = False Then
@@ -342,7 +342,7 @@ Partial Public Class J07034画
         End If
         ' From the 013 group onward every group again has a box ending in 7.
         J0131.Text = StrConv(J0131.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0131.Text) = False Then
+        If Decimal.TryParse(J0131.Text, Nothing) = False Then
             J0131.Text = 0
             '繰り返し行時の必須チェック有りのフラグ と 入力箇所が見つからない
             If blnHissu = False Then
@@ -353,7 +353,7 @@ Partial Public Class J07034画
             J0131.Text = String.Format("{0:###,###,###,##0}", CDec(J0131.Text))
         End If
         J0132.Text = StrConv(J0132.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0132.Text) = False Then
+        If Decimal.TryParse(J0132.Text, Nothing) = False Then
             J0132.Text = 0
             '繰り返し行時の必須チェック有りのフラグ と 入力箇所が見つからない
             If blnHissu = False Then
@@ -364,7 +364,7 @@ Partial Public Class J07034画
             J0132.Text = String.Format("{0:###,###,###,##0}", CDec(J0132.Text))
         End If
         J0135.Text = StrConv(J0135.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0135.Text) = False Then
+        If Decimal.TryParse(J0135.Text, Nothing) = False Then
             J0135.Text = 0
             '繰り返し行時の必須チェック有りのフラグ と 入力箇所が見つからない
             If blnHissu = False Then
@@ -375,7 +375,7 @@ Partial Public Class J07034画
             J0135.Text = String.Format("{0:###,###,###,##0}", CDec(J0135.Text))
         End If
         J0136.Text = StrConv(J0136.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0136.Text) = False Then
+        If Decimal.TryParse(J0136.Text, Nothing) = False Then
             J0136.Text = 0
             '繰り返し行時の必須チェック有りのフラグ と 入力箇所が見つからない
             If blnHissu = False Then
@@ -386,7 +386,7 @@ Partial Public Class J07034画
             J0136.Text = String.Format("{0:###,###,###,##0}", CDec(J0136.Text))
         End If
         J0137.Text = StrConv(J0137.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0137.Text) = False Then
+        If Decimal.TryParse(J0137.Text, Nothing) = False Then
             J0137.Text = 0
             '繰り返し行時の必須チェック有りのフラグ と 入力箇所が見つからない
             If blnHissu = False Then
@@ -397,7 +397,7 @@ Partial Public Class J07034画
             J0137.Text = String.Format("{0:###,###,###,##0}", CDec(J0137.Text))
         End If
         J0141.Text = StrConv(J0141.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0141.Text) = False Then
+        If Decimal.TryParse(J0141.Text, Nothing) = False Then
             J0141.Text = 0
             '繰り返し行時の必須チェック有りのフラグ と 入力箇所が見つからない
             If blnHissu = False Then
@@ -408,7 +408,7 @@ Partial Public Class J07034画
             J0141.Text = String.Format("{0:###,###,###,##0}", CDec(J0141.Text))
         End If
         J0142.Text = StrConv(J0142.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0142.Text) = False Then
+        If Decimal.TryParse(J0142.Text, Nothing) = False Then
             J0142.Text = 0
             '繰り返し行時の必須チェック有りのフラグ と 入力箇所が見つからない
             If blnHissu = False Then
@@ -419,7 +419,7 @@ Partial Public Class J07034画
             J0142.Text = String.Format("{0:###,###,###,##0}", CDec(J0142.Text))
         End If
         J0145.Text = StrConv(J0145.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0145.Text) = False Then
+        If Decimal.TryParse(J0145.Text, Nothing) = False Then
             J0145.Text = 0
             '繰り返し行時の必須チェック有りのフラグ と 入力箇所が見つからない
             If blnHissu = False Then
@@ -430,7 +430,7 @@ Partial Public Class J07034画
             J0145.Text = String.Format("{0:###,###,###,##0}", CDec(J0145.Text))
         End If
         J0146.Text = StrConv(J0146.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0146.Text) = False Then
+        If Decimal.TryParse(J0146.Text, Nothing) = False Then
             J0146.Text = 0
             '繰り返し行時の必須チェック有りのフラグ と 入力箇所が見つからない
             If blnHissu = False Then
@@ -441,7 +441,7 @@ Partial Public Class J07034画
             J0146.Text = String.Format("{0:###,###,###,##0}", CDec(J0146.Text))
         End If
         J0147.Text = StrConv(J0147.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0147.Text) = False Then
+        If Decimal.TryParse(J0147.Text, Nothing) = False Then
             J0147.Text = 0
             '繰り返し行時の必須チェック有りのフラグ と 入力箇所が見つからない
             If blnHissu = False Then
@@ -452,7 +452,7 @@ Partial Public Class J07034画
             J0147.Text = String.Format("{0:###,###,###,##0}", CDec(J0147.Text))
         End If
         J0161.Text = StrConv(J0161.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0161.Text) = False Then
+        If Decimal.TryParse(J0161.Text, Nothing) = False Then
             J0161.Text = 0
             '繰り返し行時の必須チェック有りのフラグ と 入力箇所が見つからない
             If blnHissu = False Then
@@ -463,7 +463,7 @@ Partial Public Class J07034画
             J0161.Text = String.Format("{0:###,###,###,##0}", CDec(J0161.Text))
         End If
         J0162.Text = StrConv(J0162.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0162.Text) = False Then
+        If Decimal.TryParse(J0162.Text, Nothing) = False Then
             J0162.Text = 0
             '繰り返し行時の必須チェック有りのフラグ と 入力箇所が見つからない
             If blnHissu = False Then
@@ -474,7 +474,7 @@ Partial Public Class J07034画
             J0162.Text = String.Format("{0:###,###,###,##0}", CDec(J0162.Text))
         End If
         J0165.Text = StrConv(J0165.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0165.Text) = False Then
+        If Decimal.TryParse(J0165.Text, Nothing) = False Then
             J0165.Text = 0
             '繰り返し行時の必須チェック有りのフラグ と 入力箇所が見つからない
             If blnHissu = False Then
@@ -485,7 +485,7 @@ Partial Public Class J07034画
             J0165.Text = String.Format("{0:###,###,###,##0}", CDec(J0165.Text))
         End If
         J0166.Text = StrConv(J0166.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0166.Text) = False Then
+        If Decimal.TryParse(J0166.Text, Nothing) = False Then
             J0166.Text = 0
             '繰り返し行時の必須チェック有りのフラグ と 入力箇所が見つからない
             If blnHissu = False Then
@@ -496,7 +496,7 @@ Partial Public Class J07034画
             J0166.Text = String.Format("{0:###,###,###,##0}", CDec(J0166.Text))
         End If
         J0167.Text = StrConv(J0167.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0167.Text) = False Then
+        If Decimal.TryParse(J0167.Text, Nothing) = False Then
             J0167.Text = 0
             '繰り返し行時の必須チェック有りのフラグ と 入力箇所が見つからない
             If blnHissu = False Then
@@ -507,7 +507,7 @@ Partial Public Class J07034画
             J0167.Text = String.Format("{0:###,###,###,##0}", CDec(J0167.Text))
         End If
         J0171.Text = StrConv(J0171.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0171.Text) = False Then
+        If Decimal.TryParse(J0171.Text, Nothing) = False Then
             J0171.Text = 0
             '繰り返し行時の必須チェック有りのフラグ と 入力箇所が見つからない
             If blnHissu = False Then
@@ -518,7 +518,7 @@ Partial Public Class J07034画
             J0171.Text = String.Format("{0:###,###,###,##0}", CDec(J0171.Text))
         End If
         J0172.Text = StrConv(J0172.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0172.Text) = False Then
+        If Decimal.TryParse(J0172.Text, Nothing) = False Then
             J0172.Text = 0
             '繰り返し行時の必須チェック有りのフラグ と 入力箇所が見つからない
             If blnHissu = False Then
@@ -529,7 +529,7 @@ Partial Public Class J07034画
             J0172.Text = String.Format("{0:###,###,###,##0}", CDec(J0172.Text))
         End If
         J0175.Text = StrConv(J0175.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0175.Text) = False Then
+        If Decimal.TryParse(J0175.Text, Nothing) = False Then
             J0175.Text = 0
             '繰り返し行時の必須チェック有りのフラグ と 入力箇所が見つからない
             If blnHissu = False Then
@@ -540,7 +540,7 @@ Partial Public Class J07034画
             J0175.Text = String.Format("{0:###,###,###,##0}", CDec(J0175.Text))
         End If
         J0176.Text = StrConv(J0176.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0176.Text) = False Then
+        If Decimal.TryParse(J0176.Text, Nothing) = False Then
             J0176.Text = 0
             '繰り返し行時の必須チェック有りのフラグ と 入力箇所が見つからない
             If blnHissu = False Then
@@ -552,7 +552,7 @@ Partial Public Class J07034画
         End If
         ' This is the last box checked. It takes focus only when it is the only failing box.
         J0177.Text = StrConv(J0177.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0177.Text) = False Then
+        If Decimal.TryParse(J0177.Text, Nothing) = False Then
             J0177.Text = 0
             '繰り返し行時の必須チェック有りのフラグ と 入力箇所が見つからない
             If blnHissu = False Then

@@ -24,10 +24,10 @@ Partial Public Class J07034F画
         '各画面チェック
         '***** 来期予算方針 *****
         J001101.Text = StrConv(J001101.Text, VbStrConv.Narrow, 0)
-        ' The box was narrowed on the line above so that full-width digits reach IsNumeric and
+        ' The box was narrowed on the line above so that full-width digits reach Decimal.TryParse and
         ' Decimal.Parse as ordinary half-width digits. An empty box is not numeric and lands in
         ' this branch too, so a blank field counts as an error.
-        If IsNumeric(J001101.Text) = False Then
+        If Decimal.TryParse(J001101.Text, Nothing) = False Then
             ' The invalid text is overwritten, not kept, so the user sees 0 in the box after the
             ' message. Submitting again without editing will pass, because "0" is numeric.
             J001101.Text = CStr(0)
@@ -45,10 +45,10 @@ Partial Public Class J07034F画
         ' only the box changes. Any change to the rule has to be made in every block to keep the
         ' boxes consistent.
         J001201.Text = StrConv(J001201.Text, VbStrConv.Narrow, 0)
-        ' IsNumeric accepts group separators, so text already formatted as "1,234,567" by an
+        ' Decimal.TryParse accepts group separators, so text already formatted as "1,234,567" by an
         ' earlier pass still counts as numeric. It is parsed back to the same number, so running
         ' this check again leaves formatted boxes unchanged.
-        If IsNumeric(J001201.Text) = False Then
+        If Decimal.TryParse(J001201.Text, Nothing) = False Then
             J001201.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001201
@@ -59,7 +59,7 @@ Partial Public Class J07034F画
         End If
 
         J001401.Text = StrConv(J001401.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001401.Text) = False Then
+        If Decimal.TryParse(J001401.Text, Nothing) = False Then
             J001401.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001401
@@ -68,7 +68,7 @@ Partial Public Class J07034F画
         End If
 
         J001501.Text = StrConv(J001501.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001501.Text) = False Then
+        If Decimal.TryParse(J001501.Text, Nothing) = False Then
             J001501.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001501
@@ -77,7 +77,7 @@ Partial Public Class J07034F画
         End If
 
         J001601.Text = StrConv(J001601.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001601.Text) = False Then
+        If Decimal.TryParse(J001601.Text, Nothing) = False Then
             J001601.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001601
@@ -90,7 +90,7 @@ Partial Public Class J07034F画
         ' Rows 02 to 10 are checked one row at a time across the 1, 2, 4, 5 and 6 boxes. The first
         ' failing box, and so the focus target, follows this order, so moving a block changes
         ' which box receives focus.
-        If IsNumeric(J001102.Text) = False Then
+        If Decimal.TryParse(J001102.Text, Nothing) = False Then
             J001102.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001102
@@ -99,7 +99,7 @@ Partial Public Class J07034F画
         End If
 
         J001202.Text = StrConv(J001202.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001202.Text) = False Then
+        If Decimal.TryParse(J001202.Text, Nothing) = False Then
             J001202.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001202
@@ -108,7 +108,7 @@ Partial Public Class J07034F画
         End If
 
         J001402.Text = StrConv(J001402.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001402.Text) = False Then
+        If Decimal.TryParse(J001402.Text, Nothing) = False Then
             J001402.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001402
@@ -117,7 +117,7 @@ Partial Public Class J07034F画
         End If
 
         J001502.Text = StrConv(J001502.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001502.Text) = False Then
+        If Decimal.TryParse(J001502.Text, Nothing) = False Then
             J001502.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001502
@@ -126,7 +126,7 @@ Partial Public Class J07034F画
         End If
 
         J001602.Text = StrConv(J001602.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001602.Text) = False Then
+        If Decimal.TryParse(J001602.Text, Nothing) = False Then
             J001602.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001602
@@ -135,7 +135,7 @@ Partial Public Class J07034F画
         End If
 
         J001103.Text = StrConv(J001103.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001103.Text) = False Then
+        If Decimal.TryParse(J001103.Text, Nothing) = False Then
             J001103.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001103
@@ -144,7 +144,7 @@ Partial Public Class J07034F画
         End If
 
         J001203.Text = StrConv(J001203.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001203.Text) = False Then
+        If Decimal.TryParse(J001203.Text, Nothing) = False Then
             J001203.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001203
@@ -153,7 +153,7 @@ Partial Public Class J07034F画
         End If
 
         J001403.Text = StrConv(J001403.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001403.Text) = False Then
+        If Decimal.TryParse(J001403.Text, Nothing) = False Then
             J001403.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001403
@@ -162,7 +162,7 @@ Partial Public Class J07034F画
         End If
 
         J001503.Text = StrConv(J001503.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001503.Text) = False Then
+        If Decimal.TryParse(J001503.Text, Nothing) = False Then
             J001503.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001503
@@ -171,7 +171,7 @@ Partial Public Class J07034F画
         End If
 
         J001603.Text = StrConv(J001603.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001603.Text) = False Then
+        If Decimal.TryParse(J001603.Text, Nothing) = False Then
             J001603.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001603
@@ -180,7 +180,7 @@ Partial Public Class J07034F画
         End If
 
         J001104.Text = StrConv(J001104.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001104.Text) = False Then
+        If Decimal.TryParse(J001104.Text, Nothing) = False Then
             J001104.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001104
@@ -189,7 +189,7 @@ Partial Public Class J07034F画
         End If
 
         J001204.Text = StrConv(J001204.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001204.Text) = False Then
+        If Decimal.TryParse(J001204.Text, Nothing) = False Then
             J001204.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001204
@@ -198,7 +198,7 @@ Partial Public Class J07034F画
         End If
 
         J001404.Text = StrConv(J001404.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001404.Text) = False Then
+        If Decimal.TryParse(J001404.Text, Nothing) = False Then
             J001404.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001404
@@ -207,7 +207,7 @@ Partial Public Class J07034F画
         End If
 
         J001504.Text = StrConv(J001504.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001504.Text) = False Then
+        If Decimal.TryParse(J001504.Text, Nothing) = False Then
             J001504.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001504
@@ -216,7 +216,7 @@ Partial Public Class J07034F画
         End If
 
         J001604.Text = StrConv(J001604.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001604.Text) = False Then
+        If Decimal.TryParse(J001604.Text, Nothing) = False Then
             J001604.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001604
@@ -225,7 +225,7 @@ Partial Public Class J07034F画
         End If
 
         J001105.Text = StrConv(J001105.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001105.Text) = False Then
+        If Decimal.TryParse(J001105.Text, Nothing) = False Then
             J001105.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001105
@@ -234,7 +234,7 @@ Partial Public Class J07034F画
         End If
 
         J001205.Text = StrConv(J001205.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001205.Text) = False Then
+        If Decimal.TryParse(J001205.Text, Nothing) = False Then
             J001205.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001205
@@ -243,7 +243,7 @@ Partial Public Class J07034F画
         End If
 
         J001405.Text = StrConv(J001405.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001405.Text) = False Then
+        If Decimal.TryParse(J001405.Text, Nothing) = False Then
             J001405.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001405
@@ -252,7 +252,7 @@ Partial Public Class J07034F画
         End If
 
         J001505.Text = StrConv(J001505.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001505.Text) = False Then
+        If Decimal.TryParse(J001505.Text, Nothing) = False Then
             J001505.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001505
@@ -261,7 +261,7 @@ Partial Public Class J07034F画
         End If
 
         J001605.Text = StrConv(J001605.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001605.Text) = False Then
+        If Decimal.TryParse(J001605.Text, Nothing) = False Then
             J001605.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001605
@@ -270,7 +270,7 @@ Partial Public Class J07034F画
         End If
 
         J001106.Text = StrConv(J001106.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001106.Text) = False Then
+        If Decimal.TryParse(J001106.Text, Nothing) = False Then
             J001106.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001106
@@ -279,7 +279,7 @@ Partial Public Class J07034F画
         End If
 
         J001206.Text = StrConv(J001206.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001206.Text) = False Then
+        If Decimal.TryParse(J001206.Text, Nothing) = False Then
             J001206.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001206
@@ -288,7 +288,7 @@ Partial Public Class J07034F画
         End If
 
         J001406.Text = StrConv(J001406.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001406.Text) = False Then
+        If Decimal.TryParse(J001406.Text, Nothing) = False Then
             J001406.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001406
@@ -297,7 +297,7 @@ Partial Public Class J07034F画
         End If
 
         J001506.Text = StrConv(J001506.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001506.Text) = False Then
+        If Decimal.TryParse(J001506.Text, Nothing) = False Then
             J001506.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001506
@@ -306,7 +306,7 @@ Partial Public Class J07034F画
         End If
 
         J001606.Text = StrConv(J001606.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001606.Text) = False Then
+        If Decimal.TryParse(J001606.Text, Nothing) = False Then
             J001606.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001606
@@ -315,7 +315,7 @@ Partial Public Class J07034F画
         End If
 
         J001107.Text = StrConv(J001107.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001107.Text) = False Then
+        If Decimal.TryParse(J001107.Text, Nothing) = False Then
             J001107.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001107
@@ -324,7 +324,7 @@ Partial Public Class J07034F画
         End If
 
         J001207.Text = StrConv(J001207.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001207.Text) = False Then
+        If Decimal.TryParse(J001207.Text, Nothing) = False Then
             J001207.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001207
@@ -333,7 +333,7 @@ Partial Public Class J07034F画
         End If
 
         J001407.Text = StrConv(J001407.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001407.Text) = False Then
+        If Decimal.TryParse(J001407.Text, Nothing) = False Then
             J001407.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001407
@@ -342,7 +342,7 @@ Partial Public Class J07034F画
         End If
 
         J001507.Text = StrConv(J001507.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001507.Text) = False Then
+        If Decimal.TryParse(J001507.Text, Nothing) = False Then
             J001507.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001507
@@ -351,7 +351,7 @@ Partial Public Class J07034F画
         End If
 
         J001607.Text = StrConv(J001607.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001607.Text) = False Then
+        If Decimal.TryParse(J001607.Text, Nothing) = False Then
             J001607.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001607
@@ -360,7 +360,7 @@ Partial Public Class J07034F画
         End If
 
         J001108.Text = StrConv(J001108.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001108.Text) = False Then
+        If Decimal.TryParse(J001108.Text, Nothing) = False Then
             J001108.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001108
@@ -369,7 +369,7 @@ Partial Public Class J07034F画
         End If
 
         J001208.Text = StrConv(J001208.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001208.Text) = False Then
+        If Decimal.TryParse(J001208.Text, Nothing) = False Then
             J001208.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001208
@@ -378,7 +378,7 @@ Partial Public Class J07034F画
         End If
 
         J001408.Text = StrConv(J001408.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001408.Text) = False Then
+        If Decimal.TryParse(J001408.Text, Nothing) = False Then
             J001408.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001408
@@ -387,7 +387,7 @@ Partial Public Class J07034F画
         End If
 
         J001508.Text = StrConv(J001508.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001508.Text) = False Then
+        If Decimal.TryParse(J001508.Text, Nothing) = False Then
             J001508.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001508
@@ -396,7 +396,7 @@ Partial Public Class J07034F画
         End If
 
         J001608.Text = StrConv(J001608.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001608.Text) = False Then
+        If Decimal.TryParse(J001608.Text, Nothing) = False Then
             J001608.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001608
@@ -405,7 +405,7 @@ Partial Public Class J07034F画
         End If
 
         J001109.Text = StrConv(J001109.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001109.Text) = False Then
+        If Decimal.TryParse(J001109.Text, Nothing) = False Then
             J001109.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001109
@@ -414,7 +414,7 @@ Partial Public Class J07034F画
         End If
 
         J001209.Text = StrConv(J001209.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001209.Text) = False Then
+        If Decimal.TryParse(J001209.Text, Nothing) = False Then
             J001209.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001209
@@ -423,7 +423,7 @@ Partial Public Class J07034F画
         End If
 
         J001409.Text = StrConv(J001409.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001409.Text) = False Then
+        If Decimal.TryParse(J001409.Text, Nothing) = False Then
             J001409.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001409
@@ -432,7 +432,7 @@ Partial Public Class J07034F画
         End If
 
         J001509.Text = StrConv(J001509.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001509.Text) = False Then
+        If Decimal.TryParse(J001509.Text, Nothing) = False Then
             J001509.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001509
@@ -441,7 +441,7 @@ Partial Public Class J07034F画
         End If
 
         J001609.Text = StrConv(J001609.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001609.Text) = False Then
+        If Decimal.TryParse(J001609.Text, Nothing) = False Then
             J001609.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001609
@@ -450,7 +450,7 @@ Partial Public Class J07034F画
         End If
 
         J001110.Text = StrConv(J001110.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001110.Text) = False Then
+        If Decimal.TryParse(J001110.Text, Nothing) = False Then
             J001110.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001110
@@ -459,7 +459,7 @@ Partial Public Class J07034F画
         End If
 
         J001210.Text = StrConv(J001210.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001210.Text) = False Then
+        If Decimal.TryParse(J001210.Text, Nothing) = False Then
             J001210.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001210
@@ -468,7 +468,7 @@ Partial Public Class J07034F画
         End If
 
         J001410.Text = StrConv(J001410.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001410.Text) = False Then
+        If Decimal.TryParse(J001410.Text, Nothing) = False Then
             J001410.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001410
@@ -477,7 +477,7 @@ Partial Public Class J07034F画
         End If
 
         J001510.Text = StrConv(J001510.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001510.Text) = False Then
+        If Decimal.TryParse(J001510.Text, Nothing) = False Then
             J001510.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001510
@@ -486,7 +486,7 @@ Partial Public Class J07034F画
         End If
 
         J001610.Text = StrConv(J001610.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001610.Text) = False Then
+        If Decimal.TryParse(J001610.Text, Nothing) = False Then
             J001610.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001610
@@ -497,7 +497,7 @@ Partial Public Class J07034F画
         '***** No2 *****
         J001111.Text = StrConv(J001111.Text, VbStrConv.Narrow, 0)
         ' Rows 11 to 17 follow the same per-row order across the 1, 2, 4, 5 and 6 boxes.
-        If IsNumeric(J001111.Text) = False Then
+        If Decimal.TryParse(J001111.Text, Nothing) = False Then
             J001111.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001111
@@ -506,7 +506,7 @@ Partial Public Class J07034F画
         End If
 
         J001211.Text = StrConv(J001211.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001211.Text) = False Then
+        If Decimal.TryParse(J001211.Text, Nothing) = False Then
             J001211.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001211
@@ -515,7 +515,7 @@ Partial Public Class J07034F画
         End If
 
         J001411.Text = StrConv(J001411.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001411.Text) = False Then
+        If Decimal.TryParse(J001411.Text, Nothing) = False Then
             J001411.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001411
@@ -524,7 +524,7 @@ Partial Public Class J07034F画
         End If
 
         J001511.Text = StrConv(J001511.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001511.Text) = False Then
+        If Decimal.TryParse(J001511.Text, Nothing) = False Then
             J001511.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001511
@@ -533,7 +533,7 @@ Partial Public Class J07034F画
         End If
 
         J001611.Text = StrConv(J001611.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001611.Text) = False Then
+        If Decimal.TryParse(J001611.Text, Nothing) = False Then
             J001611.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001611
@@ -542,7 +542,7 @@ Partial Public Class J07034F画
         End If
 
         J001112.Text = StrConv(J001112.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001112.Text) = False Then
+        If Decimal.TryParse(J001112.Text, Nothing) = False Then
             J001112.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001112
@@ -551,7 +551,7 @@ Partial Public Class J07034F画
         End If
 
         J001212.Text = StrConv(J001212.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001212.Text) = False Then
+        If Decimal.TryParse(J001212.Text, Nothing) = False Then
             J001212.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001212
@@ -560,7 +560,7 @@ Partial Public Class J07034F画
         End If
 
         J001412.Text = StrConv(J001412.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001412.Text) = False Then
+        If Decimal.TryParse(J001412.Text, Nothing) = False Then
             J001412.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001412
@@ -569,7 +569,7 @@ Partial Public Class J07034F画
         End If
 
         J001512.Text = StrConv(J001512.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001512.Text) = False Then
+        If Decimal.TryParse(J001512.Text, Nothing) = False Then
             J001512.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001512
@@ -578,7 +578,7 @@ Partial Public Class J07034F画
         End If
 
         J001612.Text = StrConv(J001612.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001612.Text) = False Then
+        If Decimal.TryParse(J001612.Text, Nothing) = False Then
             J001612.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001612
@@ -587,7 +587,7 @@ Partial Public Class J07034F画
         End If
 
         J001113.Text = StrConv(J001113.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001113.Text) = False Then
+        If Decimal.TryParse(J001113.Text, Nothing) = False Then
             J001113.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001113
@@ -596,7 +596,7 @@ Partial Public Class J07034F画
         End If
 
         J001213.Text = StrConv(J001213.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001213.Text) = False Then
+        If Decimal.TryParse(J001213.Text, Nothing) = False Then
             J001213.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001213
@@ -605,7 +605,7 @@ Partial Public Class J07034F画
         End If
 
         J001413.Text = StrConv(J001413.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001413.Text) = False Then
+        If Decimal.TryParse(J001413.Text, Nothing) = False Then
             J001413.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001413
@@ -614,7 +614,7 @@ Partial Public Class J07034F画
         End If
 
         J001513.Text = StrConv(J001513.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001513.Text) = False Then
+        If Decimal.TryParse(J001513.Text, Nothing) = False Then
             J001513.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001513
@@ -623,7 +623,7 @@ Partial Public Class J07034F画
         End If
 
         J001613.Text = StrConv(J001613.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001613.Text) = False Then
+        If Decimal.TryParse(J001613.Text, Nothing) = False Then
             J001613.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001613
@@ -632,7 +632,7 @@ Partial Public Class J07034F画
         End If
 
         J001114.Text = StrConv(J001114.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001114.Text) = False Then
+        If Decimal.TryParse(J001114.Text, Nothing) = False Then
             J001114.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001114
@@ -641,7 +641,7 @@ Partial Public Class J07034F画
         End If
 
         J001214.Text = StrConv(J001214.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001214.Text) = False Then
+        If Decimal.TryParse(J001214.Text, Nothing) = False Then
             J001214.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001214
@@ -650,7 +650,7 @@ Partial Public Class J07034F画
         End If
 
         J001414.Text = StrConv(J001414.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001414.Text) = False Then
+        If Decimal.TryParse(J001414.Text, Nothing) = False Then
             J001414.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001414
@@ -659,7 +659,7 @@ Partial Public Class J07034F画
         End If
 
         J001514.Text = StrConv(J001514.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001514.Text) = False Then
+        If Decimal.TryParse(J001514.Text, Nothing) = False Then
             J001514.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001514
@@ -668,7 +668,7 @@ Partial Public Class J07034F画
         End If
 
         J001614.Text = StrConv(J001614.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001614.Text) = False Then
+        If Decimal.TryParse(J001614.Text, Nothing) = False Then
             J001614.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001614
@@ -677,7 +677,7 @@ Partial Public Class J07034F画
         End If
 
         J001115.Text = StrConv(J001115.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001115.Text) = False Then
+        If Decimal.TryParse(J001115.Text, Nothing) = False Then
             J001115.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001115
@@ -686,7 +686,7 @@ Partial Public Class J07034F画
         End If
 
         J001215.Text = StrConv(J001215.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001215.Text) = False Then
+        If Decimal.TryParse(J001215.Text, Nothing) = False Then
             J001215.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001215
@@ -695,7 +695,7 @@ Partial Public Class J07034F画
         End If
 
         J001415.Text = StrConv(J001415.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001415.Text) = False Then
+        If Decimal.TryParse(J001415.Text, Nothing) = False Then
             J001415.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001415
@@ -704,7 +704,7 @@ Partial Public Class J07034F画
         End If
 
         J001515.Text = StrConv(J001515.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001515.Text) = False Then
+        If Decimal.TryParse(J001515.Text, Nothing) = False Then
             J001515.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001515
@@ -713,7 +713,7 @@ Partial Public Class J07034F画
         End If
 
         J001615.Text = StrConv(J001615.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001615.Text) = False Then
+        If Decimal.TryParse(J001615.Text, Nothing) = False Then
             J001615.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001615
@@ -722,7 +722,7 @@ Partial Public Class J07034F画
         End If
 
         J001116.Text = StrConv(J001116.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001116.Text) = False Then
+        If Decimal.TryParse(J001116.Text, Nothing) = False Then
             J001116.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001116
@@ -731,7 +731,7 @@ Partial Public Class J07034F画
         End If
 
         J001216.Text = StrConv(J001216.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001216.Text) = False Then
+        If Decimal.TryParse(J001216.Text, Nothing) = False Then
             J001216.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001216
@@ -740,7 +740,7 @@ Partial Public Class J07034F画
         End If
 
         J001416.Text = StrConv(J001416.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001416.Text) = False Then
+        If Decimal.TryParse(J001416.Text, Nothing) = False Then
             J001416.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001416
@@ -749,7 +749,7 @@ Partial Public Class J07034F画
         End If
 
         J001516.Text = StrConv(J001516.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001516.Text) = False Then
+        If Decimal.TryParse(J001516.Text, Nothing) = False Then
             J001516.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001516
@@ -758,7 +758,7 @@ Partial Public Class J07034F画
         End If
 
         J001616.Text = StrConv(J001616.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001616.Text) = False Then
+        If Decimal.TryParse(J001616.Text, Nothing) = False Then
             J001616.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001616
@@ -767,7 +767,7 @@ Partial Public Class J07034F画
         End If
 
         J001117.Text = StrConv(J001117.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001117.Text) = False Then
+        If Decimal.TryParse(J001117.Text, Nothing) = False Then
             J001117.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001117
@@ -776,7 +776,7 @@ Partial Public Class J07034F画
         End If
 
         J001217.Text = StrConv(J001217.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001217.Text) = False Then
+        If Decimal.TryParse(J001217.Text, Nothing) = False Then
             J001217.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001217
@@ -785,7 +785,7 @@ Partial Public Class J07034F画
         End If
 
         J001417.Text = StrConv(J001417.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001417.Text) = False Then
+        If Decimal.TryParse(J001417.Text, Nothing) = False Then
             J001417.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001417
@@ -794,7 +794,7 @@ Partial Public Class J07034F画
         End If
 
         J001517.Text = StrConv(J001517.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001517.Text) = False Then
+        If Decimal.TryParse(J001517.Text, Nothing) = False Then
             J001517.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001517
@@ -803,7 +803,7 @@ Partial Public Class J07034F画
         End If
 
         J001617.Text = StrConv(J001617.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001617.Text) = False Then
+        If Decimal.TryParse(J001617.Text, Nothing) = False Then
             J001617.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001617
@@ -815,7 +815,7 @@ Partial Public Class J07034F画
         J001118.Text = StrConv(J001118.Text, VbStrConv.Narrow, 0)
         ' Rows 18 to 36 are checked here. Row 18 includes the 6 box, but from row 19 on only the
         ' 1, 2, 4 and 5 boxes of each row are checked.
-        If IsNumeric(J001118.Text) = False Then
+        If Decimal.TryParse(J001118.Text, Nothing) = False Then
             J001118.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001118
@@ -824,7 +824,7 @@ Partial Public Class J07034F画
         End If
 
         J001218.Text = StrConv(J001218.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001218.Text) = False Then
+        If Decimal.TryParse(J001218.Text, Nothing) = False Then
             J001218.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001218
@@ -833,7 +833,7 @@ Partial Public Class J07034F画
         End If
 
         J001418.Text = StrConv(J001418.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001418.Text) = False Then
+        If Decimal.TryParse(J001418.Text, Nothing) = False Then
             J001418.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001418
@@ -842,7 +842,7 @@ Partial Public Class J07034F画
         End If
 
         J001518.Text = StrConv(J001518.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001518.Text) = False Then
+        If Decimal.TryParse(J001518.Text, Nothing) = False Then
             J001518.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001518
@@ -851,7 +851,7 @@ Partial Public Class J07034F画
         End If
 
         J001618.Text = StrConv(J001618.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001618.Text) = False Then
+        If Decimal.TryParse(J001618.Text, Nothing) = False Then
             J001618.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001618
@@ -860,7 +860,7 @@ Partial Public Class J07034F画
         End If
 
         J001119.Text = StrConv(J001119.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001119.Text) = False Then
+        If Decimal.TryParse(J001119.Text, Nothing) = False Then
             J001119.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001119
@@ -869,7 +869,7 @@ Partial Public Class J07034F画
         End If
 
         J001219.Text = StrConv(J001219.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001219.Text) = False Then
+        If Decimal.TryParse(J001219.Text, Nothing) = False Then
             J001219.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001219
@@ -878,7 +878,7 @@ Partial Public Class J07034F画
         End If
 
         J001419.Text = StrConv(J001419.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001419.Text) = False Then
+        If Decimal.TryParse(J001419.Text, Nothing) = False Then
             J001419.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001419
@@ -887,7 +887,7 @@ Partial Public Class J07034F画
         End If
 
         J001519.Text = StrConv(J001519.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001519.Text) = False Then
+        If Decimal.TryParse(J001519.Text, Nothing) = False Then
             J001519.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001519
@@ -896,7 +896,7 @@ Partial Public Class J07034F画
         End If
 
         J001120.Text = StrConv(J001120.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001120.Text) = False Then
+        If Decimal.TryParse(J001120.Text, Nothing) = False Then
             J001120.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001120
@@ -905,7 +905,7 @@ Partial Public Class J07034F画
         End If
 
         J001220.Text = StrConv(J001220.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001220.Text) = False Then
+        If Decimal.TryParse(J001220.Text, Nothing) = False Then
             J001220.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001220
@@ -914,7 +914,7 @@ Partial Public Class J07034F画
         End If
 
         J001420.Text = StrConv(J001420.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001420.Text) = False Then
+        If Decimal.TryParse(J001420.Text, Nothing) = False Then
             J001420.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001420
@@ -923,7 +923,7 @@ Partial Public Class J07034F画
         End If
 
         J001520.Text = StrConv(J001520.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001520.Text) = False Then
+        If Decimal.TryParse(J001520.Text, Nothing) = False Then
             J001520.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001520
@@ -932,7 +932,7 @@ Partial Public Class J07034F画
         End If
 
         J001121.Text = StrConv(J001121.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001121.Text) = False Then
+        If Decimal.TryParse(J001121.Text, Nothing) = False Then
             J001121.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001121
@@ -941,7 +941,7 @@ Partial Public Class J07034F画
         End If
 
         J001221.Text = StrConv(J001221.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001221.Text) = False Then
+        If Decimal.TryParse(J001221.Text, Nothing) = False Then
             J001221.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001221
@@ -950,7 +950,7 @@ Partial Public Class J07034F画
         End If
 
         J001421.Text = StrConv(J001421.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001421.Text) = False Then
+        If Decimal.TryParse(J001421.Text, Nothing) = False Then
             J001421.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001421
@@ -959,7 +959,7 @@ Partial Public Class J07034F画
         End If
 
         J001521.Text = StrConv(J001521.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001521.Text) = False Then
+        If Decimal.TryParse(J001521.Text, Nothing) = False Then
             J001521.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001521
@@ -968,7 +968,7 @@ Partial Public Class J07034F画
         End If
 
         J001122.Text = StrConv(J001122.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001122.Text) = False Then
+        If Decimal.TryParse(J001122.Text, Nothing) = False Then
             J001122.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001122
@@ -977,7 +977,7 @@ Partial Public Class J07034F画
         End If
 
         J001222.Text = StrConv(J001222.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001222.Text) = False Then
+        If Decimal.TryParse(J001222.Text, Nothing) = False Then
             J001222.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001222
@@ -986,7 +986,7 @@ Partial Public Class J07034F画
         End If
 
         J001422.Text = StrConv(J001422.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001422.Text) = False Then
+        If Decimal.TryParse(J001422.Text, Nothing) = False Then
             J001422.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001422
@@ -995,7 +995,7 @@ Partial Public Class J07034F画
         End If
 
         J001522.Text = StrConv(J001522.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001522.Text) = False Then
+        If Decimal.TryParse(J001522.Text, Nothing) = False Then
             J001522.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001522
@@ -1004,7 +1004,7 @@ Partial Public Class J07034F画
         End If
 
         J001123.Text = StrConv(J001123.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001123.Text) = False Then
+        If Decimal.TryParse(J001123.Text, Nothing) = False Then
             J001123.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001123
@@ -1013,7 +1013,7 @@ Partial Public Class J07034F画
         End If
 
         J001223.Text = StrConv(J001223.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001223.Text) = False Then
+        If Decimal.TryParse(J001223.Text, Nothing) = False Then
             J001223.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001223
@@ -1022,7 +1022,7 @@ Partial Public Class J07034F画
         End If
 
         J001423.Text = StrConv(J001423.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001423.Text) = False Then
+        If Decimal.TryParse(J001423.Text, Nothing) = False Then
             J001423.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001423
@@ -1031,7 +1031,7 @@ Partial Public Class J07034F画
         End If
 
         J001523.Text = StrConv(J001523.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001523.Text) = False Then
+        If Decimal.TryParse(J001523.Text, Nothing) = False Then
             J001523.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001523
@@ -1040,7 +1040,7 @@ Partial Public Class J07034F画
         End If
 
         J001124.Text = StrConv(J001124.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001124.Text) = False Then
+        If Decimal.TryParse(J001124.Text, Nothing) = False Then
             J001124.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001124
@@ -1049,7 +1049,7 @@ Partial Public Class J07034F画
         End If
 
         J001224.Text = StrConv(J001224.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001224.Text) = False Then
+        If Decimal.TryParse(J001224.Text, Nothing) = False Then
             J001224.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001224
@@ -1058,7 +1058,7 @@ Partial Public Class J07034F画
         End If
 
         J001424.Text = StrConv(J001424.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001424.Text) = False Then
+        If Decimal.TryParse(J001424.Text, Nothing) = False Then
             J001424.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001424
@@ -1067,7 +1067,7 @@ Partial Public Class J07034F画
         End If
 
         J001524.Text = StrConv(J001524.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001524.Text) = False Then
+        If Decimal.TryParse(J001524.Text, Nothing) = False Then
             J001524.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001524
@@ -1076,7 +1076,7 @@ Partial Public Class J07034F画
         End If
 
         J001125.Text = StrConv(J001125.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001125.Text) = False Then
+        If Decimal.TryParse(J001125.Text, Nothing) = False Then
             J001125.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001125
@@ -1085,7 +1085,7 @@ Partial Public Class J07034F画
         End If
 
         J001225.Text = StrConv(J001225.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001225.Text) = False Then
+        If Decimal.TryParse(J001225.Text, Nothing) = False Then
             J001225.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001225
@@ -1094,7 +1094,7 @@ Partial Public Class J07034F画
         End If
 
         J001425.Text = StrConv(J001425.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001425.Text) = False Then
+        If Decimal.TryParse(J001425.Text, Nothing) = False Then
             J001425.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001425
@@ -1103,7 +1103,7 @@ Partial Public Class J07034F画
         End If
 
         J001525.Text = StrConv(J001525.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001525.Text) = False Then
+        If Decimal.TryParse(J001525.Text, Nothing) = False Then
             J001525.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001525
@@ -1112,7 +1112,7 @@ Partial Public Class J07034F画
         End If
 
         J001126.Text = StrConv(J001126.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001126.Text) = False Then
+        If Decimal.TryParse(J001126.Text, Nothing) = False Then
             J001126.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001126
@@ -1121,7 +1121,7 @@ Partial Public Class J07034F画
         End If
 
         J001226.Text = StrConv(J001226.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001226.Text) = False Then
+        If Decimal.TryParse(J001226.Text, Nothing) = False Then
             J001226.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001226
@@ -1130,7 +1130,7 @@ Partial Public Class J07034F画
         End If
 
         J001426.Text = StrConv(J001426.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001426.Text) = False Then
+        If Decimal.TryParse(J001426.Text, Nothing) = False Then
             J001426.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001426
@@ -1139,7 +1139,7 @@ Partial Public Class J07034F画
         End If
 
         J001526.Text = StrConv(J001526.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001526.Text) = False Then
+        If Decimal.TryParse(J001526.Text, Nothing) = False Then
             J001526.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001526
@@ -1148,7 +1148,7 @@ Partial Public Class J07034F画
         End If
 
         J001127.Text = StrConv(J001127.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001127.Text) = False Then
+        If Decimal.TryParse(J001127.Text, Nothing) = False Then
             J001127.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001127
@@ -1157,7 +1157,7 @@ Partial Public Class J07034F画
         End If
 
         J001227.Text = StrConv(J001227.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001227.Text) = False Then
+        If Decimal.TryParse(J001227.Text, Nothing) = False Then
             J001227.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001227
@@ -1166,7 +1166,7 @@ Partial Public Class J07034F画
         End If
 
         J001427.Text = StrConv(J001427.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001427.Text) = False Then
+        If Decimal.TryParse(J001427.Text, Nothing) = False Then
             J001427.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001427
@@ -1175,7 +1175,7 @@ Partial Public Class J07034F画
         End If
 
         J001527.Text = StrConv(J001527.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001527.Text) = False Then
+        If Decimal.TryParse(J001527.Text, Nothing) = False Then
             J001527.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001527
@@ -1184,7 +1184,7 @@ Partial Public Class J07034F画
         End If
 
         J001128.Text = StrConv(J001128.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001128.Text) = False Then
+        If Decimal.TryParse(J001128.Text, Nothing) = False Then
             J001128.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001128
@@ -1193,7 +1193,7 @@ Partial Public Class J07034F画
         End If
 
         J001228.Text = StrConv(J001228.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001228.Text) = False Then
+        If Decimal.TryParse(J001228.Text, Nothing) = False Then
             J001228.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001228
@@ -1202,7 +1202,7 @@ Partial Public Class J07034F画
         End If
 
         J001428.Text = StrConv(J001428.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001428.Text) = False Then
+        If Decimal.TryParse(J001428.Text, Nothing) = False Then
             J001428.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001428
@@ -1211,7 +1211,7 @@ Partial Public Class J07034F画
         End If
 
         J001528.Text = StrConv(J001528.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001528.Text) = False Then
+        If Decimal.TryParse(J001528.Text, Nothing) = False Then
             J001528.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001528
@@ -1220,7 +1220,7 @@ Partial Public Class J07034F画
         End If
 
         J001129.Text = StrConv(J001129.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001129.Text) = False Then
+        If Decimal.TryParse(J001129.Text, Nothing) = False Then
             J001129.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001129
@@ -1229,7 +1229,7 @@ Partial Public Class J07034F画
         End If
 
         J001229.Text = StrConv(J001229.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001229.Text) = False Then
+        If Decimal.TryParse(J001229.Text, Nothing) = False Then
             J001229.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001229
@@ -1238,7 +1238,7 @@ Partial Public Class J07034F画
         End If
 
         J001429.Text = StrConv(J001429.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001429.Text) = False Then
+        If Decimal.TryParse(J001429.Text, Nothing) = False Then
             J001429.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001429
@@ -1247,7 +1247,7 @@ Partial Public Class J07034F画
         End If
 
         J001529.Text = StrConv(J001529.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001529.Text) = False Then
+        If Decimal.TryParse(J001529.Text, Nothing) = False Then
             J001529.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001529
@@ -1256,7 +1256,7 @@ Partial Public Class J07034F画
         End If
 
         J001130.Text = StrConv(J001130.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001130.Text) = False Then
+        If Decimal.TryParse(J001130.Text, Nothing) = False Then
             J001130.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001130
@@ -1265,7 +1265,7 @@ Partial Public Class J07034F画
         End If
 
         J001230.Text = StrConv(J001230.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001230.Text) = False Then
+        If Decimal.TryParse(J001230.Text, Nothing) = False Then
             J001230.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001230
@@ -1274,7 +1274,7 @@ Partial Public Class J07034F画
         End If
 
         J001430.Text = StrConv(J001430.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001430.Text) = False Then
+        If Decimal.TryParse(J001430.Text, Nothing) = False Then
             J001430.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001430
@@ -1283,7 +1283,7 @@ Partial Public Class J07034F画
         End If
 
         J001530.Text = StrConv(J001530.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001530.Text) = False Then
+        If Decimal.TryParse(J001530.Text, Nothing) = False Then
             J001530.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001530
@@ -1292,7 +1292,7 @@ Partial Public Class J07034F画
         End If
 
         J001131.Text = StrConv(J001131.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001131.Text) = False Then
+        If Decimal.TryParse(J001131.Text, Nothing) = False Then
             J001131.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001131
@@ -1301,7 +1301,7 @@ Partial Public Class J07034F画
         End If
 
         J001231.Text = StrConv(J001231.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001231.Text) = False Then
+        If Decimal.TryParse(J001231.Text, Nothing) = False Then
             J001231.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001231
@@ -1310,7 +1310,7 @@ Partial Public Class J07034F画
         End If
 
         J001431.Text = StrConv(J001431.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001431.Text) = False Then
+        If Decimal.TryParse(J001431.Text, Nothing) = False Then
             J001431.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001431
@@ -1319,7 +1319,7 @@ Partial Public Class J07034F画
         End If
 
         J001531.Text = StrConv(J001531.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001531.Text) = False Then
+        If Decimal.TryParse(J001531.Text, Nothing) = False Then
             J001531.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001531
@@ -1328,7 +1328,7 @@ Partial Public Class J07034F画
         End If
 
         J001132.Text = StrConv(J001132.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001132.Text) = False Then
+        If Decimal.TryParse(J001132.Text, Nothing) = False Then
             J001132.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001132
@@ -1337,7 +1337,7 @@ Partial Public Class J07034F画
         End If
 
         J001232.Text = StrConv(J001232.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001232.Text) = False Then
+        If Decimal.TryParse(J001232.Text, Nothing) = False Then
             J001232.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001232
@@ -1346,7 +1346,7 @@ Partial Public Class J07034F画
         End If
 
         J001432.Text = StrConv(J001432.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001432.Text) = False Then
+        If Decimal.TryParse(J001432.Text, Nothing) = False Then
             J001432.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001432
@@ -1355,7 +1355,7 @@ Partial Public Class J07034F画
         End If
 
         J001532.Text = StrConv(J001532.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001532.Text) = False Then
+        If Decimal.TryParse(J001532.Text, Nothing) = False Then
             J001532.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001532
@@ -1364,7 +1364,7 @@ Partial Public Class J07034F画
         End If
 
         J001133.Text = StrConv(J001133.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001133.Text) = False Then
+        If Decimal.TryParse(J001133.Text, Nothing) = False Then
             J001133.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001133
@@ -1373,7 +1373,7 @@ Partial Public Class J07034F画
         End If
 
         J001233.Text = StrConv(J001233.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001233.Text) = False Then
+        If Decimal.TryParse(J001233.Text, Nothing) = False Then
             J001233.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001233
@@ -1382,7 +1382,7 @@ Partial Public Class J07034F画
         End If
 
         J001433.Text = StrConv(J001433.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001433.Text) = False Then
+        If Decimal.TryParse(J001433.Text, Nothing) = False Then
             J001433.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001433
@@ -1391,7 +1391,7 @@ Partial Public Class J07034F画
         End If
 
         J001533.Text = StrConv(J001533.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001533.Text) = False Then
+        If Decimal.TryParse(J001533.Text, Nothing) = False Then
             J001533.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001533
@@ -1400,7 +1400,7 @@ Partial Public Class J07034F画
         End If
 
         J001134.Text = StrConv(J001134.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001134.Text) = False Then
+        If Decimal.TryParse(J001134.Text, Nothing) = False Then
             J001134.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001134
@@ -1409,7 +1409,7 @@ Partial Public Class J07034F画
         End If
 
         J001234.Text = StrConv(J001234.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001234.Text) = False Then
+        If Decimal.TryParse(J001234.Text, Nothing) = False Then
             J001234.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001234
@@ -1418,7 +1418,7 @@ Partial Public Class J07034F画
         End If
 
         J001434.Text = StrConv(J001434.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001434.Text) = False Then
+        If Decimal.TryParse(J001434.Text, Nothing) = False Then
             J001434.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001434
@@ -1427,7 +1427,7 @@ Partial Public Class J07034F画
         End If
 
         J001534.Text = StrConv(J001534.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001534.Text) = False Then
+        If Decimal.TryParse(J001534.Text, Nothing) = False Then
             J001534.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001534
@@ -1436,7 +1436,7 @@ Partial Public Class J07034F画
         End If
 
         J001135.Text = StrConv(J001135.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001135.Text) = False Then
+        If Decimal.TryParse(J001135.Text, Nothing) = False Then
             J001135.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001135
@@ -1445,7 +1445,7 @@ Partial Public Class J07034F画
         End If
 
         J001235.Text = StrConv(J001235.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001235.Text) = False Then
+        If Decimal.TryParse(J001235.Text, Nothing) = False Then
             J001235.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001235
@@ -1454,7 +1454,7 @@ Partial Public Class J07034F画
         End If
 
         J001435.Text = StrConv(J001435.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001435.Text) = False Then
+        If Decimal.TryParse(J001435.Text, Nothing) = False Then
             J001435.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001435
@@ -1463,7 +1463,7 @@ Partial Public Class J07034F画
         End If
 
         J001535.Text = StrConv(J001535.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001535.Text) = False Then
+        If Decimal.TryParse(J001535.Text, Nothing) = False Then
             J001535.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001535
@@ -1472,7 +1472,7 @@ Partial Public Class J07034F画
         End If
 
         J001136.Text = StrConv(J001136.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001136.Text) = False Then
+        If Decimal.TryParse(J001136.Text, Nothing) = False Then
             J001136.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001136
@@ -1481,7 +1481,7 @@ Partial Public Class J07034F画
         End If
 
         J001236.Text = StrConv(J001236.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001236.Text) = False Then
+        If Decimal.TryParse(J001236.Text, Nothing) = False Then
             J001236.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001236
@@ -1490,7 +1490,7 @@ Partial Public Class J07034F画
         End If
 
         J001436.Text = StrConv(J001436.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001436.Text) = False Then
+        If Decimal.TryParse(J001436.Text, Nothing) = False Then
             J001436.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001436
@@ -1499,7 +1499,7 @@ Partial Public Class J07034F画
         End If
 
         J001536.Text = StrConv(J001536.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001536.Text) = False Then
+        If Decimal.TryParse(J001536.Text, Nothing) = False Then
             J001536.Text = CStr(0)
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001536

@@ -29,7 +29,7 @@ Partial Public Class J07035画
         Dim iFocusTarget As TextBox = Nothing
 
 
-        ' Full-width input is converted to half-width before any test, so IsNumeric and
+        ' Full-width input is converted to half-width before any test, so Decimal.TryParse and
         ' Decimal.Parse only see the narrowed text. For example, "１２３４５" becomes "12345" here and
         ' "12,345" after formatting.
         J0011.Text = StrConv(J0011.Text, VbStrConv.Narrow)
@@ -37,7 +37,7 @@ Partial Public Class J07035画
         ' zero rather than left blank. Text already shown with separators, such as "12,345" from
         ' an earlier pass, passes here and in Decimal.Parse under the current culture. Running the
         ' check again on formatted text therefore gives the same result.
-        If Not IsNumeric(J0011.Text) Then
+        If Not Decimal.TryParse(J0011.Text, Nothing) Then
             ' The Integer 0 is converted to the string "0". This is the same text the format below
             ' produces for a zero amount, so a reset field passes the next check unchanged.
             J0011.Text = 0
@@ -60,7 +60,7 @@ Partial Public Class J07035画
         ' The remaining blocks repeat the same three steps for each field: narrow, test, then
         ' either reset to zero or reformat.
         J0012.Text = StrConv(J0012.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0012.Text) Then
+        If Not Decimal.TryParse(J0012.Text, Nothing) Then
             J0012.Text = 0
             If iFlgErr = False Then
                 iFlgErr = True
@@ -70,7 +70,7 @@ Partial Public Class J07035画
             J0012.Text = String.Format("{0:###,###,###,##0}", CDec(J0012.Text))
         End If
         J0015.Text = StrConv(J0015.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0015.Text) Then
+        If Not Decimal.TryParse(J0015.Text, Nothing) Then
             J0015.Text = 0
             If iFlgErr = False Then
                 iFlgErr = True
@@ -80,7 +80,7 @@ Partial Public Class J07035画
             J0015.Text = String.Format("{0:###,###,###,##0}", CDec(J0015.Text))
         End If
         J0016.Text = StrConv(J0016.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0016.Text) Then
+        If Not Decimal.TryParse(J0016.Text, Nothing) Then
             J0016.Text = 0
             If iFlgErr = False Then
                 iFlgErr = True
@@ -90,7 +90,7 @@ Partial Public Class J07035画
             J0016.Text = String.Format("{0:###,###,###,##0}", CDec(J0016.Text))
         End If
         J0017.Text = StrConv(J0017.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0017.Text) Then
+        If Not Decimal.TryParse(J0017.Text, Nothing) Then
             J0017.Text = 0
             If iFlgErr = False Then
                 iFlgErr = True
@@ -100,7 +100,7 @@ Partial Public Class J07035画
             J0017.Text = String.Format("{0:###,###,###,##0}", CDec(J0017.Text))
         End If
         J0031.Text = StrConv(J0031.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0031.Text) Then
+        If Not Decimal.TryParse(J0031.Text, Nothing) Then
             J0031.Text = 0
             If iFlgErr = False Then
                 iFlgErr = True
@@ -110,7 +110,7 @@ Partial Public Class J07035画
             J0031.Text = String.Format("{0:###,###,###,##0}", CDec(J0031.Text))
         End If
         J0032.Text = StrConv(J0032.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0032.Text) Then
+        If Not Decimal.TryParse(J0032.Text, Nothing) Then
             J0032.Text = 0
             If iFlgErr = False Then
                 iFlgErr = True
@@ -120,7 +120,7 @@ Partial Public Class J07035画
             J0032.Text = String.Format("{0:###,###,###,##0}", CDec(J0032.Text))
         End If
         J0035.Text = StrConv(J0035.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0035.Text) Then
+        If Not Decimal.TryParse(J0035.Text, Nothing) Then
             J0035.Text = 0
             If iFlgErr = False Then
                 iFlgErr = True
@@ -130,7 +130,7 @@ Partial Public Class J07035画
             J0035.Text = String.Format("{0:###,###,###,##0}", CDec(J0035.Text))
         End If
         J0036.Text = StrConv(J0036.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0036.Text) Then
+        If Not Decimal.TryParse(J0036.Text, Nothing) Then
             J0036.Text = 0
             If iFlgErr = False Then
                 iFlgErr = True
@@ -140,7 +140,7 @@ Partial Public Class J07035画
             J0036.Text = String.Format("{0:###,###,###,##0}", CDec(J0036.Text))
         End If
         J0037.Text = StrConv(J0037.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0037.Text) Then
+        If Not Decimal.TryParse(J0037.Text, Nothing) Then
             J0037.Text = 0
             If iFlgErr = False Then
                 iFlgErr = True
@@ -150,7 +150,7 @@ Partial Public Class J07035画
             J0037.Text = String.Format("{0:###,###,###,##0}", CDec(J0037.Text))
         End If
         J0051.Text = StrConv(J0051.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0051.Text) Then
+        If Not Decimal.TryParse(J0051.Text, Nothing) Then
             J0051.Text = 0
             If iFlgErr = False Then
                 iFlgErr = True
@@ -160,7 +160,7 @@ Partial Public Class J07035画
             J0051.Text = String.Format("{0:###,###,###,##0}", CDec(J0051.Text))
         End If
         J0052.Text = StrConv(J0052.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0052.Text) Then
+        If Not Decimal.TryParse(J0052.Text, Nothing) Then
             J0052.Text = 0
             If iFlgErr = False Then
                 iFlgErr = True
@@ -170,7 +170,7 @@ Partial Public Class J07035画
             J0052.Text = String.Format("{0:###,###,###,##0}", CDec(J0052.Text))
         End If
         J0055.Text = StrConv(J0055.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0055.Text) Then
+        If Not Decimal.TryParse(J0055.Text, Nothing) Then
             J0055.Text = 0
             If iFlgErr = False Then
                 iFlgErr = True
@@ -180,7 +180,7 @@ Partial Public Class J07035画
             J0055.Text = String.Format("{0:###,###,###,##0}", CDec(J0055.Text))
         End If
         J0056.Text = StrConv(J0056.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0056.Text) Then
+        If Not Decimal.TryParse(J0056.Text, Nothing) Then
             J0056.Text = 0
             If iFlgErr = False Then
                 iFlgErr = True
@@ -190,7 +190,7 @@ Partial Public Class J07035画
             J0056.Text = String.Format("{0:###,###,###,##0}", CDec(J0056.Text))
         End If
         J0057.Text = StrConv(J0057.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0057.Text) Then
+        If Not Decimal.TryParse(J0057.Text, Nothing) Then
             J0057.Text = 0
             If iFlgErr = False Then
                 iFlgErr = True
@@ -200,7 +200,7 @@ Partial Public Class J07035画
             J0057.Text = String.Format("{0:###,###,###,##0}", CDec(J0057.Text))
         End If
         J0071.Text = StrConv(J0071.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0071.Text) Then
+        If Not Decimal.TryParse(J0071.Text, Nothing) Then
             J0071.Text = 0
             If iFlgErr = False Then
                 iFlgErr = True
@@ -210,7 +210,7 @@ Partial Public Class J07035画
             J0071.Text = String.Format("{0:###,###,###,##0}", CDec(J0071.Text))
         End If
         J0072.Text = StrConv(J0072.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0072.Text) Then
+        If Not Decimal.TryParse(J0072.Text, Nothing) Then
             J0072.Text = 0
             If iFlgErr = False Then
                 iFlgErr = True
@@ -220,7 +220,7 @@ Partial Public Class J07035画
             J0072.Text = String.Format("{0:###,###,###,##0}", CDec(J0072.Text))
         End If
         J0075.Text = StrConv(J0075.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0075.Text) Then
+        If Not Decimal.TryParse(J0075.Text, Nothing) Then
             J0075.Text = 0
             If iFlgErr = False Then
                 iFlgErr = True
@@ -230,7 +230,7 @@ Partial Public Class J07035画
             J0075.Text = String.Format("{0:###,###,###,##0}", CDec(J0075.Text))
         End If
         J0076.Text = StrConv(J0076.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0076.Text) Then
+        If Not Decimal.TryParse(J0076.Text, Nothing) Then
             J0076.Text = 0
             If iFlgErr = False Then
                 iFlgErr = True
@@ -240,7 +240,7 @@ Partial Public Class J07035画
             J0076.Text = String.Format("{0:###,###,###,##0}", CDec(J0076.Text))
         End If
         J0091.Text = StrConv(J0091.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0091.Text) Then
+        If Not Decimal.TryParse(J0091.Text, Nothing) Then
             J0091.Text = 0
             If iFlgErr = False Then
                 iFlgErr = True
@@ -250,7 +250,7 @@ Partial Public Class J07035画
             J0091.Text = String.Format("{0:###,###,###,##0}", CDec(J0091.Text))
         End If
         J0092.Text = StrConv(J0092.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0092.Text) Then
+        If Not Decimal.TryParse(J0092.Text, Nothing) Then
             J0092.Text = 0
             If iFlgErr = False Then
                 iFlgErr = True
@@ -260,7 +260,7 @@ Partial Public Class J07035画
             J0092.Text = String.Format("{0:###,###,###,##0}", CDec(J0092.Text))
         End If
         J0095.Text = StrConv(J0095.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0095.Text) Then
+        If Not Decimal.TryParse(J0095.Text, Nothing) Then
             J0095.Text = 0
             If iFlgErr = False Then
                 iFlgErr = True
@@ -270,7 +270,7 @@ Partial Public Class J07035画
             J0095.Text = String.Format("{0:###,###,###,##0}", CDec(J0095.Text))
         End If
         J0096.Text = StrConv(J0096.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0096.Text) Then
+        If Not Decimal.TryParse(J0096.Text, Nothing) Then
             J0096.Text = 0
             If iFlgErr = False Then
                 iFlgErr = True
@@ -280,7 +280,7 @@ Partial Public Class J07035画
             J0096.Text = String.Format("{0:###,###,###,##0}", CDec(J0096.Text))
         End If
         J0111.Text = StrConv(J0111.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0111.Text) Then
+        If Not Decimal.TryParse(J0111.Text, Nothing) Then
             J0111.Text = 0
             If iFlgErr = False Then
                 iFlgErr = True
@@ -290,7 +290,7 @@ Partial Public Class J07035画
             J0111.Text = String.Format("{0:###,###,###,##0}", CDec(J0111.Text))
         End If
         J0112.Text = StrConv(J0112.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0112.Text) Then
+        If Not Decimal.TryParse(J0112.Text, Nothing) Then
             J0112.Text = 0
             If iFlgErr = False Then
                 iFlgErr = True
@@ -300,7 +300,7 @@ Partial Public Class J07035画
             J0112.Text = String.Format("{0:###,###,###,##0}", CDec(J0112.Text))
         End If
         J0115.Text = StrConv(J0115.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0115.Text) Then
+        If Not Decimal.TryParse(J0115.Text, Nothing) Then
             J0115.Text = 0
             If iFlgErr = False Then
                 iFlgErr = True
@@ -310,7 +310,7 @@ Partial Public Class J07035画
             J0115.Text = String.Format("{0:###,###,###,##0}", CDec(J0115.Text))
         End If
         J0116.Text = StrConv(J0116.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0116.Text) Then
+        If Not Decimal.TryParse(J0116.Text, Nothing) Then
             J0116.Text = 0
             If iFlgErr = False Then
                 iFlgErr = True
@@ -320,7 +320,7 @@ Partial Public Class J07035画
             J0116.Text = String.Format("{0:###,###,###,##0}", CDec(J0116.Text))
         End If
         J0131.Text = StrConv(J0131.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0131.Text) Then
+        If Not Decimal.TryParse(J0131.Text, Nothing) Then
             J0131.Text = 0
             If iFlgErr = False Then
                 iFlgErr = True
@@ -330,7 +330,7 @@ Partial Public Class J07035画
             J0131.Text = String.Format("{0:###,###,###,##0}", CDec(J0131.Text))
         End If
         J0132.Text = StrConv(J0132.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0132.Text) Then
+        If Not Decimal.TryParse(J0132.Text, Nothing) Then
             J0132.Text = 0
             If iFlgErr = False Then
                 iFlgErr = True
@@ -340,7 +340,7 @@ Partial Public Class J07035画
             J0132.Text = String.Format("{0:###,###,###,##0}", CDec(J0132.Text))
         End If
         J0135.Text = StrConv(J0135.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0135.Text) Then
+        If Not Decimal.TryParse(J0135.Text, Nothing) Then
             J0135.Text = 0
             If iFlgErr = False Then
                 iFlgErr = True
@@ -350,7 +350,7 @@ Partial Public Class J07035画
             J0135.Text = String.Format("{0:###,###,###,##0}", CDec(J0135.Text))
         End If
         J0136.Text = StrConv(J0136.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0136.Text) Then
+        If Not Decimal.TryParse(J0136.Text, Nothing) Then
             J0136.Text = 0
             If iFlgErr = False Then
                 iFlgErr = True
@@ -360,7 +360,7 @@ Partial Public Class J07035画
             J0136.Text = String.Format("{0:###,###,###,##0}", CDec(J0136.Text))
         End If
         J0137.Text = StrConv(J0137.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0137.Text) Then
+        If Not Decimal.TryParse(J0137.Text, Nothing) Then
             J0137.Text = 0
             If iFlgErr = False Then
                 iFlgErr = True
@@ -370,7 +370,7 @@ Partial Public Class J07035画
             J0137.Text = String.Format("{0:###,###,###,##0}", CDec(J0137.Text))
         End If
         J0141.Text = StrConv(J0141.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0141.Text) Then
+        If Not Decimal.TryParse(J0141.Text, Nothing) Then
             J0141.Text = 0
             If iFlgErr = False Then
                 iFlgErr = True
@@ -380,7 +380,7 @@ Partial Public Class J07035画
             J0141.Text = String.Format("{0:###,###,###,##0}", CDec(J0141.Text))
         End If
         J0142.Text = StrConv(J0142.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0142.Text) Then
+        If Not Decimal.TryParse(J0142.Text, Nothing) Then
             J0142.Text = 0
             If iFlgErr = False Then
                 iFlgErr = True
@@ -390,7 +390,7 @@ Partial Public Class J07035画
             J0142.Text = String.Format("{0:###,###,###,##0}", CDec(J0142.Text))
         End If
         J0145.Text = StrConv(J0145.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0145.Text) Then
+        If Not Decimal.TryParse(J0145.Text, Nothing) Then
             J0145.Text = 0
             If iFlgErr = False Then
                 iFlgErr = True
@@ -400,7 +400,7 @@ Partial Public Class J07035画
             J0145.Text = String.Format("{0:###,###,###,##0}", CDec(J0145.Text))
         End If
         J0146.Text = StrConv(J0146.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0146.Text) Then
+        If Not Decimal.TryParse(J0146.Text, Nothing) Then
             J0146.Text = 0
             If iFlgErr = False Then
                 iFlgErr = True
@@ -410,7 +410,7 @@ Partial Public Class J07035画
             J0146.Text = String.Format("{0:###,###,###,##0}", CDec(J0146.Text))
         End If
         J0147.Text = StrConv(J0147.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0147.Text) Then
+        If Not Decimal.TryParse(J0147.Text, Nothing) Then
             J0147.Text = 0
             If iFlgErr = False Then
                 iFlgErr = True
@@ -420,7 +420,7 @@ Partial Public Class J07035画
             J0147.Text = String.Format("{0:###,###,###,##0}", CDec(J0147.Text))
         End If
         J0161.Text = StrConv(J0161.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0161.Text) Then
+        If Not Decimal.TryParse(J0161.Text, Nothing) Then
             J0161.Text = 0
             If iFlgErr = False Then
                 iFlgErr = True
@@ -430,7 +430,7 @@ Partial Public Class J07035画
             J0161.Text = String.Format("{0:###,###,###,##0}", CDec(J0161.Text))
         End If
         J0162.Text = StrConv(J0162.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0162.Text) Then
+        If Not Decimal.TryParse(J0162.Text, Nothing) Then
             J0162.Text = 0
             If iFlgErr = False Then
                 iFlgErr = True
@@ -440,7 +440,7 @@ Partial Public Class J07035画
             J0162.Text = String.Format("{0:###,###,###,##0}", CDec(J0162.Text))
         End If
         J0165.Text = StrConv(J0165.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0165.Text) Then
+        If Not Decimal.TryParse(J0165.Text, Nothing) Then
             J0165.Text = 0
             If iFlgErr = False Then
                 iFlgErr = True
@@ -450,7 +450,7 @@ Partial Public Class J07035画
             J0165.Text = String.Format("{0:###,###,###,##0}", CDec(J0165.Text))
         End If
         J0166.Text = StrConv(J0166.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0166.Text) Then
+        If Not Decimal.TryParse(J0166.Text, Nothing) Then
             J0166.Text = 0
             If iFlgErr = False Then
                 iFlgErr = True
@@ -460,7 +460,7 @@ Partial Public Class J07035画
             J0166.Text = String.Format("{0:###,###,###,##0}", CDec(J0166.Text))
         End If
         J0167.Text = StrConv(J0167.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0167.Text) Then
+        If Not Decimal.TryParse(J0167.Text, Nothing) Then
             J0167.Text = 0
             If iFlgErr = False Then
                 iFlgErr = True
@@ -470,7 +470,7 @@ Partial Public Class J07035画
             J0167.Text = String.Format("{0:###,###,###,##0}", CDec(J0167.Text))
         End If
         J0171.Text = StrConv(J0171.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0171.Text) Then
+        If Not Decimal.TryParse(J0171.Text, Nothing) Then
             J0171.Text = 0
             If iFlgErr = False Then
                 iFlgErr = True
@@ -480,7 +480,7 @@ Partial Public Class J07035画
             J0171.Text = String.Format("{0:###,###,###,##0}", CDec(J0171.Text))
         End If
         J0172.Text = StrConv(J0172.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0172.Text) Then
+        If Not Decimal.TryParse(J0172.Text, Nothing) Then
             J0172.Text = 0
             If iFlgErr = False Then
                 iFlgErr = True
@@ -490,7 +490,7 @@ Partial Public Class J07035画
             J0172.Text = String.Format("{0:###,###,###,##0}", CDec(J0172.Text))
         End If
         J0175.Text = StrConv(J0175.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0175.Text) Then
+        If Not Decimal.TryParse(J0175.Text, Nothing) Then
             J0175.Text = 0
             If iFlgErr = False Then
                 iFlgErr = True
@@ -500,7 +500,7 @@ Partial Public Class J07035画
             J0175.Text = String.Format("{0:###,###,###,##0}", CDec(J0175.Text))
         End If
         J0176.Text = StrConv(J0176.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0176.Text) Then
+        If Not Decimal.TryParse(J0176.Text, Nothing) Then
             J0176.Text = 0
             If iFlgErr = False Then
                 iFlgErr = True
@@ -512,7 +512,7 @@ Partial Public Class J07035画
         ' Last field in the sequence. It receives the focus only when every field above it is
         ' valid.
         J0177.Text = StrConv(J0177.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0177.Text) Then
+        If Not Decimal.TryParse(J0177.Text, Nothing) Then
             J0177.Text = 0
             If iFlgErr = False Then
                 iFlgErr = True

@@ -32,7 +32,7 @@ Partial Public Class J07035F画
         ' the same as text that is not a number. Text already formatted by an earlier pass, such
         ' as "1,234", passes and parses back to the same value. Running the check again on its own
         ' output therefore gives the same text.
-        If Not (IsNumeric(J001101.Text)) Then
+        If Not (Decimal.TryParse(J001101.Text, Nothing)) Then
             ' The Integer 0 becomes the string "0" on assignment. That is the same text the format
             ' below gives for zero, so on the next pass a field set here passes the check and the
             ' error does not repeat.
@@ -54,7 +54,7 @@ Partial Public Class J07035F画
         End If
 
         J001201.Text = StrConv(J001201.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001201.Text)) Then
+        If Not (Decimal.TryParse(J001201.Text, Nothing)) Then
             J001201.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -65,7 +65,7 @@ Partial Public Class J07035F画
         End If
 
         J001401.Text = StrConv(J001401.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001401.Text)) Then
+        If Not (Decimal.TryParse(J001401.Text, Nothing)) Then
             J001401.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -76,7 +76,7 @@ Partial Public Class J07035F画
         End If
 
         J001501.Text = StrConv(J001501.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001501.Text)) Then
+        If Not (Decimal.TryParse(J001501.Text, Nothing)) Then
             J001501.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -87,7 +87,7 @@ Partial Public Class J07035F画
         End If
 
         J001601.Text = StrConv(J001601.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001601.Text)) Then
+        If Not (Decimal.TryParse(J001601.Text, Nothing)) Then
             J001601.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -100,7 +100,7 @@ Partial Public Class J07035F画
         ' Fields ending in 02: J001102, J001202, J001402, J001502 and J001602. A bad field here
         ' gets focus only when every field ending in 01 passed.
         J001102.Text = StrConv(J001102.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001102.Text)) Then
+        If Not (Decimal.TryParse(J001102.Text, Nothing)) Then
             J001102.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -111,7 +111,7 @@ Partial Public Class J07035F画
         End If
 
         J001202.Text = StrConv(J001202.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001202.Text)) Then
+        If Not (Decimal.TryParse(J001202.Text, Nothing)) Then
             J001202.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -122,7 +122,7 @@ Partial Public Class J07035F画
         End If
 
         J001402.Text = StrConv(J001402.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001402.Text)) Then
+        If Not (Decimal.TryParse(J001402.Text, Nothing)) Then
             J001402.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -133,7 +133,7 @@ Partial Public Class J07035F画
         End If
 
         J001502.Text = StrConv(J001502.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001502.Text)) Then
+        If Not (Decimal.TryParse(J001502.Text, Nothing)) Then
             J001502.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -144,7 +144,7 @@ Partial Public Class J07035F画
         End If
 
         J001602.Text = StrConv(J001602.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001602.Text)) Then
+        If Not (Decimal.TryParse(J001602.Text, Nothing)) Then
             J001602.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -157,7 +157,7 @@ Partial Public Class J07035F画
         ' Fields ending in 03: J001103, J001203, J001403, J001503 and J001603. A bad field here
         ' gets focus only when all fields ending in 01 and 02 passed.
         J001103.Text = StrConv(J001103.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001103.Text)) Then
+        If Not (Decimal.TryParse(J001103.Text, Nothing)) Then
             J001103.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -168,7 +168,7 @@ Partial Public Class J07035F画
         End If
 
         J001203.Text = StrConv(J001203.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001203.Text)) Then
+        If Not (Decimal.TryParse(J001203.Text, Nothing)) Then
             J001203.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -179,7 +179,7 @@ Partial Public Class J07035F画
         End If
 
         J001403.Text = StrConv(J001403.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001403.Text)) Then
+        If Not (Decimal.TryParse(J001403.Text, Nothing)) Then
             J001403.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -190,7 +190,7 @@ Partial Public Class J07035F画
         End If
 
         J001503.Text = StrConv(J001503.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001503.Text)) Then
+        If Not (Decimal.TryParse(J001503.Text, Nothing)) Then
             J001503.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -201,7 +201,7 @@ Partial Public Class J07035F画
         End If
 
         J001603.Text = StrConv(J001603.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001603.Text)) Then
+        If Not (Decimal.TryParse(J001603.Text, Nothing)) Then
             J001603.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -214,7 +214,7 @@ Partial Public Class J07035F画
         ' Fields ending in 04: J001104, J001204, J001404, J001504 and J001604. A bad field here
         ' gets focus only when all fields ending in 01 to 03 passed.
         J001104.Text = StrConv(J001104.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001104.Text)) Then
+        If Not (Decimal.TryParse(J001104.Text, Nothing)) Then
             J001104.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -225,7 +225,7 @@ Partial Public Class J07035F画
         End If
 
         J001204.Text = StrConv(J001204.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001204.Text)) Then
+        If Not (Decimal.TryParse(J001204.Text, Nothing)) Then
             J001204.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -236,7 +236,7 @@ Partial Public Class J07035F画
         End If
 
         J001404.Text = StrConv(J001404.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001404.Text)) Then
+        If Not (Decimal.TryParse(J001404.Text, Nothing)) Then
             J001404.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -247,7 +247,7 @@ Partial Public Class J07035F画
         End If
 
         J001504.Text = StrConv(J001504.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001504.Text)) Then
+        If Not (Decimal.TryParse(J001504.Text, Nothing)) Then
             J001504.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -258,7 +258,7 @@ Partial Public Class J07035F画
         End If
 
         J001604.Text = StrConv(J001604.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001604.Text)) Then
+        If Not (Decimal.TryParse(J001604.Text, Nothing)) Then
             J001604.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -271,7 +271,7 @@ Partial Public Class J07035F画
         ' Fields ending in 05: J001105, J001205, J001405, J001505 and J001605. A bad field here
         ' gets focus only when all fields ending in 01 to 04 passed.
         J001105.Text = StrConv(J001105.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001105.Text)) Then
+        If Not (Decimal.TryParse(J001105.Text, Nothing)) Then
             J001105.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -282,7 +282,7 @@ Partial Public Class J07035F画
         End If
 
         J001205.Text = StrConv(J001205.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001205.Text)) Then
+        If Not (Decimal.TryParse(J001205.Text, Nothing)) Then
             J001205.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -293,7 +293,7 @@ Partial Public Class J07035F画
         End If
 
         J001405.Text = StrConv(J001405.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001405.Text)) Then
+        If Not (Decimal.TryParse(J001405.Text, Nothing)) Then
             J001405.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -304,7 +304,7 @@ Partial Public Class J07035F画
         End If
 
         J001505.Text = StrConv(J001505.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001505.Text)) Then
+        If Not (Decimal.TryParse(J001505.Text, Nothing)) Then
             J001505.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -315,7 +315,7 @@ Partial Public Class J07035F画
         End If
 
         J001605.Text = StrConv(J001605.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001605.Text)) Then
+        If Not (Decimal.TryParse(J001605.Text, Nothing)) Then
             J001605.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -328,7 +328,7 @@ Partial Public Class J07035F画
         ' Fields ending in 06: J001106, J001206, J001406, J001506 and J001606. A bad field here
         ' gets focus only when all fields ending in 01 to 05 passed.
         J001106.Text = StrConv(J001106.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001106.Text)) Then
+        If Not (Decimal.TryParse(J001106.Text, Nothing)) Then
             J001106.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -339,7 +339,7 @@ Partial Public Class J07035F画
         End If
 
         J001206.Text = StrConv(J001206.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001206.Text)) Then
+        If Not (Decimal.TryParse(J001206.Text, Nothing)) Then
             J001206.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -350,7 +350,7 @@ Partial Public Class J07035F画
         End If
 
         J001406.Text = StrConv(J001406.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001406.Text)) Then
+        If Not (Decimal.TryParse(J001406.Text, Nothing)) Then
             J001406.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -361,7 +361,7 @@ Partial Public Class J07035F画
         End If
 
         J001506.Text = StrConv(J001506.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001506.Text)) Then
+        If Not (Decimal.TryParse(J001506.Text, Nothing)) Then
             J001506.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -372,7 +372,7 @@ Partial Public Class J07035F画
         End If
 
         J001606.Text = StrConv(J001606.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001606.Text)) Then
+        If Not (Decimal.TryParse(J001606.Text, Nothing)) Then
             J001606.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -385,7 +385,7 @@ Partial Public Class J07035F画
         ' Fields ending in 07: J001107, J001207, J001407, J001507 and J001607. A bad field here
         ' gets focus only when all fields ending in 01 to 06 passed.
         J001107.Text = StrConv(J001107.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001107.Text)) Then
+        If Not (Decimal.TryParse(J001107.Text, Nothing)) Then
             J001107.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -396,7 +396,7 @@ Partial Public Class J07035F画
         End If
 
         J001207.Text = StrConv(J001207.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001207.Text)) Then
+        If Not (Decimal.TryParse(J001207.Text, Nothing)) Then
             J001207.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -407,7 +407,7 @@ Partial Public Class J07035F画
         End If
 
         J001407.Text = StrConv(J001407.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001407.Text)) Then
+        If Not (Decimal.TryParse(J001407.Text, Nothing)) Then
             J001407.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -418,7 +418,7 @@ Partial Public Class J07035F画
         End If
 
         J001507.Text = StrConv(J001507.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001507.Text)) Then
+        If Not (Decimal.TryParse(J001507.Text, Nothing)) Then
             J001507.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -429,7 +429,7 @@ Partial Public Class J07035F画
         End If
 
         J001607.Text = StrConv(J001607.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001607.Text)) Then
+        If Not (Decimal.TryParse(J001607.Text, Nothing)) Then
             J001607.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -442,7 +442,7 @@ Partial Public Class J07035F画
         ' Fields ending in 08: J001108, J001208, J001408, J001508 and J001608. A bad field here
         ' gets focus only when all fields ending in 01 to 07 passed.
         J001108.Text = StrConv(J001108.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001108.Text)) Then
+        If Not (Decimal.TryParse(J001108.Text, Nothing)) Then
             J001108.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -453,7 +453,7 @@ Partial Public Class J07035F画
         End If
 
         J001208.Text = StrConv(J001208.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001208.Text)) Then
+        If Not (Decimal.TryParse(J001208.Text, Nothing)) Then
             J001208.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -464,7 +464,7 @@ Partial Public Class J07035F画
         End If
 
         J001408.Text = StrConv(J001408.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001408.Text)) Then
+        If Not (Decimal.TryParse(J001408.Text, Nothing)) Then
             J001408.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -475,7 +475,7 @@ Partial Public Class J07035F画
         End If
 
         J001508.Text = StrConv(J001508.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001508.Text)) Then
+        If Not (Decimal.TryParse(J001508.Text, Nothing)) Then
             J001508.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -486,7 +486,7 @@ Partial Public Class J07035F画
         End If
 
         J001608.Text = StrConv(J001608.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001608.Text)) Then
+        If Not (Decimal.TryParse(J001608.Text, Nothing)) Then
             J001608.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -499,7 +499,7 @@ Partial Public Class J07035F画
         ' Fields ending in 09: J001109, J001209, J001409, J001509 and J001609. A bad field here
         ' gets focus only when all fields ending in 01 to 08 passed.
         J001109.Text = StrConv(J001109.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001109.Text)) Then
+        If Not (Decimal.TryParse(J001109.Text, Nothing)) Then
             J001109.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -510,7 +510,7 @@ Partial Public Class J07035F画
         End If
 
         J001209.Text = StrConv(J001209.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001209.Text)) Then
+        If Not (Decimal.TryParse(J001209.Text, Nothing)) Then
             J001209.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -521,7 +521,7 @@ Partial Public Class J07035F画
         End If
 
         J001409.Text = StrConv(J001409.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001409.Text)) Then
+        If Not (Decimal.TryParse(J001409.Text, Nothing)) Then
             J001409.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -532,7 +532,7 @@ Partial Public Class J07035F画
         End If
 
         J001509.Text = StrConv(J001509.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001509.Text)) Then
+        If Not (Decimal.TryParse(J001509.Text, Nothing)) Then
             J001509.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -543,7 +543,7 @@ Partial Public Class J07035F画
         End If
 
         J001609.Text = StrConv(J001609.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001609.Text)) Then
+        If Not (Decimal.TryParse(J001609.Text, Nothing)) Then
             J001609.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -556,7 +556,7 @@ Partial Public Class J07035F画
         ' Fields ending in 10: J001110, J001210, J001410, J001510 and J001610. A bad field here
         ' gets focus only when all fields ending in 01 to 09 passed.
         J001110.Text = StrConv(J001110.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001110.Text)) Then
+        If Not (Decimal.TryParse(J001110.Text, Nothing)) Then
             J001110.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -567,7 +567,7 @@ Partial Public Class J07035F画
         End If
 
         J001210.Text = StrConv(J001210.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001210.Text)) Then
+        If Not (Decimal.TryParse(J001210.Text, Nothing)) Then
             J001210.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -578,7 +578,7 @@ Partial Public Class J07035F画
         End If
 
         J001410.Text = StrConv(J001410.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001410.Text)) Then
+        If Not (Decimal.TryParse(J001410.Text, Nothing)) Then
             J001410.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -589,7 +589,7 @@ Partial Public Class J07035F画
         End If
 
         J001510.Text = StrConv(J001510.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001510.Text)) Then
+        If Not (Decimal.TryParse(J001510.Text, Nothing)) Then
             J001510.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -600,7 +600,7 @@ Partial Public Class J07035F画
         End If
 
         J001610.Text = StrConv(J001610.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001610.Text)) Then
+        If Not (Decimal.TryParse(J001610.Text, Nothing)) Then
             J001610.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -613,7 +613,7 @@ Partial Public Class J07035F画
         ' Fields ending in 11: J001111, J001211, J001411, J001511 and J001611. A bad field here
         ' gets focus only when all fields ending in 01 to 10 passed.
         J001111.Text = StrConv(J001111.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001111.Text)) Then
+        If Not (Decimal.TryParse(J001111.Text, Nothing)) Then
             J001111.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -624,7 +624,7 @@ Partial Public Class J07035F画
         End If
 
         J001211.Text = StrConv(J001211.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001211.Text)) Then
+        If Not (Decimal.TryParse(J001211.Text, Nothing)) Then
             J001211.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -635,7 +635,7 @@ Partial Public Class J07035F画
         End If
 
         J001411.Text = StrConv(J001411.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001411.Text)) Then
+        If Not (Decimal.TryParse(J001411.Text, Nothing)) Then
             J001411.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -646,7 +646,7 @@ Partial Public Class J07035F画
         End If
 
         J001511.Text = StrConv(J001511.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001511.Text)) Then
+        If Not (Decimal.TryParse(J001511.Text, Nothing)) Then
             J001511.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -657,7 +657,7 @@ Partial Public Class J07035F画
         End If
 
         J001611.Text = StrConv(J001611.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001611.Text)) Then
+        If Not (Decimal.TryParse(J001611.Text, Nothing)) Then
             J001611.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -670,7 +670,7 @@ Partial Public Class J07035F画
         ' Fields ending in 12: J001112, J001212, J001412, J001512 and J001612. A bad field here
         ' gets focus only when all fields ending in 01 to 11 passed.
         J001112.Text = StrConv(J001112.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001112.Text)) Then
+        If Not (Decimal.TryParse(J001112.Text, Nothing)) Then
             J001112.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -681,7 +681,7 @@ Partial Public Class J07035F画
         End If
 
         J001212.Text = StrConv(J001212.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001212.Text)) Then
+        If Not (Decimal.TryParse(J001212.Text, Nothing)) Then
             J001212.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -692,7 +692,7 @@ Partial Public Class J07035F画
         End If
 
         J001412.Text = StrConv(J001412.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001412.Text)) Then
+        If Not (Decimal.TryParse(J001412.Text, Nothing)) Then
             J001412.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -703,7 +703,7 @@ Partial Public Class J07035F画
         End If
 
         J001512.Text = StrConv(J001512.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001512.Text)) Then
+        If Not (Decimal.TryParse(J001512.Text, Nothing)) Then
             J001512.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -714,7 +714,7 @@ Partial Public Class J07035F画
         End If
 
         J001612.Text = StrConv(J001612.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001612.Text)) Then
+        If Not (Decimal.TryParse(J001612.Text, Nothing)) Then
             J001612.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -727,7 +727,7 @@ Partial Public Class J07035F画
         ' Fields ending in 13: J001113, J001213, J001413, J001513 and J001613. A bad field here
         ' gets focus only when all fields ending in 01 to 12 passed.
         J001113.Text = StrConv(J001113.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001113.Text)) Then
+        If Not (Decimal.TryParse(J001113.Text, Nothing)) Then
             J001113.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -738,7 +738,7 @@ Partial Public Class J07035F画
         End If
 
         J001213.Text = StrConv(J001213.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001213.Text)) Then
+        If Not (Decimal.TryParse(J001213.Text, Nothing)) Then
             J001213.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -749,7 +749,7 @@ Partial Public Class J07035F画
         End If
 
         J001413.Text = StrConv(J001413.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001413.Text)) Then
+        If Not (Decimal.TryParse(J001413.Text, Nothing)) Then
             J001413.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -760,7 +760,7 @@ Partial Public Class J07035F画
         End If
 
         J001513.Text = StrConv(J001513.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001513.Text)) Then
+        If Not (Decimal.TryParse(J001513.Text, Nothing)) Then
             J001513.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -771,7 +771,7 @@ Partial Public Class J07035F画
         End If
 
         J001613.Text = StrConv(J001613.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001613.Text)) Then
+        If Not (Decimal.TryParse(J001613.Text, Nothing)) Then
             J001613.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -784,7 +784,7 @@ Partial Public Class J07035F画
         ' Fields ending in 14: J001114, J001214, J001414, J001514 and J001614. A bad field here
         ' gets focus only when all fields ending in 01 to 13 passed.
         J001114.Text = StrConv(J001114.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001114.Text)) Then
+        If Not (Decimal.TryParse(J001114.Text, Nothing)) Then
             J001114.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -795,7 +795,7 @@ Partial Public Class J07035F画
         End If
 
         J001214.Text = StrConv(J001214.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001214.Text)) Then
+        If Not (Decimal.TryParse(J001214.Text, Nothing)) Then
             J001214.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -806,7 +806,7 @@ Partial Public Class J07035F画
         End If
 
         J001414.Text = StrConv(J001414.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001414.Text)) Then
+        If Not (Decimal.TryParse(J001414.Text, Nothing)) Then
             J001414.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -817,7 +817,7 @@ Partial Public Class J07035F画
         End If
 
         J001514.Text = StrConv(J001514.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001514.Text)) Then
+        If Not (Decimal.TryParse(J001514.Text, Nothing)) Then
             J001514.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -828,7 +828,7 @@ Partial Public Class J07035F画
         End If
 
         J001614.Text = StrConv(J001614.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001614.Text)) Then
+        If Not (Decimal.TryParse(J001614.Text, Nothing)) Then
             J001614.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -841,7 +841,7 @@ Partial Public Class J07035F画
         ' Fields ending in 15: J001115, J001215, J001415, J001515 and J001615. A bad field here
         ' gets focus only when all fields ending in 01 to 14 passed.
         J001115.Text = StrConv(J001115.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001115.Text)) Then
+        If Not (Decimal.TryParse(J001115.Text, Nothing)) Then
             J001115.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -852,7 +852,7 @@ Partial Public Class J07035F画
         End If
 
         J001215.Text = StrConv(J001215.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001215.Text)) Then
+        If Not (Decimal.TryParse(J001215.Text, Nothing)) Then
             J001215.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -863,7 +863,7 @@ Partial Public Class J07035F画
         End If
 
         J001415.Text = StrConv(J001415.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001415.Text)) Then
+        If Not (Decimal.TryParse(J001415.Text, Nothing)) Then
             J001415.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -874,7 +874,7 @@ Partial Public Class J07035F画
         End If
 
         J001515.Text = StrConv(J001515.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001515.Text)) Then
+        If Not (Decimal.TryParse(J001515.Text, Nothing)) Then
             J001515.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -885,7 +885,7 @@ Partial Public Class J07035F画
         End If
 
         J001615.Text = StrConv(J001615.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001615.Text)) Then
+        If Not (Decimal.TryParse(J001615.Text, Nothing)) Then
             J001615.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -898,7 +898,7 @@ Partial Public Class J07035F画
         ' Fields ending in 16: J001116, J001216, J001416, J001516 and J001616. A bad field here
         ' gets focus only when all fields ending in 01 to 15 passed.
         J001116.Text = StrConv(J001116.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001116.Text)) Then
+        If Not (Decimal.TryParse(J001116.Text, Nothing)) Then
             J001116.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -909,7 +909,7 @@ Partial Public Class J07035F画
         End If
 
         J001216.Text = StrConv(J001216.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001216.Text)) Then
+        If Not (Decimal.TryParse(J001216.Text, Nothing)) Then
             J001216.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -920,7 +920,7 @@ Partial Public Class J07035F画
         End If
 
         J001416.Text = StrConv(J001416.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001416.Text)) Then
+        If Not (Decimal.TryParse(J001416.Text, Nothing)) Then
             J001416.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -931,7 +931,7 @@ Partial Public Class J07035F画
         End If
 
         J001516.Text = StrConv(J001516.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001516.Text)) Then
+        If Not (Decimal.TryParse(J001516.Text, Nothing)) Then
             J001516.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -942,7 +942,7 @@ Partial Public Class J07035F画
         End If
 
         J001616.Text = StrConv(J001616.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001616.Text)) Then
+        If Not (Decimal.TryParse(J001616.Text, Nothing)) Then
             J001616.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -955,7 +955,7 @@ Partial Public Class J07035F画
         ' Fields ending in 17: J001117, J001217, J001417, J001517 and J001617. A bad field here
         ' gets focus only when all fields ending in 01 to 16 passed.
         J001117.Text = StrConv(J001117.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001117.Text)) Then
+        If Not (Decimal.TryParse(J001117.Text, Nothing)) Then
             J001117.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -966,7 +966,7 @@ Partial Public Class J07035F画
         End If
 
         J001217.Text = StrConv(J001217.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001217.Text)) Then
+        If Not (Decimal.TryParse(J001217.Text, Nothing)) Then
             J001217.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -977,7 +977,7 @@ Partial Public Class J07035F画
         End If
 
         J001417.Text = StrConv(J001417.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001417.Text)) Then
+        If Not (Decimal.TryParse(J001417.Text, Nothing)) Then
             J001417.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -988,7 +988,7 @@ Partial Public Class J07035F画
         End If
 
         J001517.Text = StrConv(J001517.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001517.Text)) Then
+        If Not (Decimal.TryParse(J001517.Text, Nothing)) Then
             J001517.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -999,7 +999,7 @@ Partial Public Class J07035F画
         End If
 
         J001617.Text = StrConv(J001617.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001617.Text)) Then
+        If Not (Decimal.TryParse(J001617.Text, Nothing)) Then
             J001617.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1013,7 +1013,7 @@ Partial Public Class J07035F画
         ' group with a J0016 field. A bad field here gets focus only when all fields ending in 01
         ' to 17 passed.
         J001118.Text = StrConv(J001118.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001118.Text)) Then
+        If Not (Decimal.TryParse(J001118.Text, Nothing)) Then
             J001118.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1024,7 +1024,7 @@ Partial Public Class J07035F画
         End If
 
         J001218.Text = StrConv(J001218.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001218.Text)) Then
+        If Not (Decimal.TryParse(J001218.Text, Nothing)) Then
             J001218.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1035,7 +1035,7 @@ Partial Public Class J07035F画
         End If
 
         J001418.Text = StrConv(J001418.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001418.Text)) Then
+        If Not (Decimal.TryParse(J001418.Text, Nothing)) Then
             J001418.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1046,7 +1046,7 @@ Partial Public Class J07035F画
         End If
 
         J001518.Text = StrConv(J001518.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001518.Text)) Then
+        If Not (Decimal.TryParse(J001518.Text, Nothing)) Then
             J001518.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1057,7 +1057,7 @@ Partial Public Class J07035F画
         End If
 
         J001618.Text = StrConv(J001618.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001618.Text)) Then
+        If Not (Decimal.TryParse(J001618.Text, Nothing)) Then
             J001618.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1071,7 +1071,7 @@ Partial Public Class J07035F画
         ' J0015. Here that means J001119, J001219, J001419 and J001519. A bad field here gets
         ' focus only when all fields ending in 01 to 18 passed.
         J001119.Text = StrConv(J001119.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001119.Text)) Then
+        If Not (Decimal.TryParse(J001119.Text, Nothing)) Then
             J001119.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1082,7 +1082,7 @@ Partial Public Class J07035F画
         End If
 
         J001219.Text = StrConv(J001219.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001219.Text)) Then
+        If Not (Decimal.TryParse(J001219.Text, Nothing)) Then
             J001219.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1093,7 +1093,7 @@ Partial Public Class J07035F画
         End If
 
         J001419.Text = StrConv(J001419.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001419.Text)) Then
+        If Not (Decimal.TryParse(J001419.Text, Nothing)) Then
             J001419.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1104,7 +1104,7 @@ Partial Public Class J07035F画
         End If
 
         J001519.Text = StrConv(J001519.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001519.Text)) Then
+        If Not (Decimal.TryParse(J001519.Text, Nothing)) Then
             J001519.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1117,7 +1117,7 @@ Partial Public Class J07035F画
         ' Fields ending in 20: J001120, J001220, J001420 and J001520. A bad field here gets focus
         ' only when all fields ending in 01 to 19 passed.
         J001120.Text = StrConv(J001120.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001120.Text)) Then
+        If Not (Decimal.TryParse(J001120.Text, Nothing)) Then
             J001120.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1128,7 +1128,7 @@ Partial Public Class J07035F画
         End If
 
         J001220.Text = StrConv(J001220.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001220.Text)) Then
+        If Not (Decimal.TryParse(J001220.Text, Nothing)) Then
             J001220.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1139,7 +1139,7 @@ Partial Public Class J07035F画
         End If
 
         J001420.Text = StrConv(J001420.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001420.Text)) Then
+        If Not (Decimal.TryParse(J001420.Text, Nothing)) Then
             J001420.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1150,7 +1150,7 @@ Partial Public Class J07035F画
         End If
 
         J001520.Text = StrConv(J001520.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001520.Text)) Then
+        If Not (Decimal.TryParse(J001520.Text, Nothing)) Then
             J001520.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1163,7 +1163,7 @@ Partial Public Class J07035F画
         ' Fields ending in 21: J001121, J001221, J001421 and J001521. A bad field here gets focus
         ' only when all fields ending in 01 to 20 passed.
         J001121.Text = StrConv(J001121.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001121.Text)) Then
+        If Not (Decimal.TryParse(J001121.Text, Nothing)) Then
             J001121.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1174,7 +1174,7 @@ Partial Public Class J07035F画
         End If
 
         J001221.Text = StrConv(J001221.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001221.Text)) Then
+        If Not (Decimal.TryParse(J001221.Text, Nothing)) Then
             J001221.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1185,7 +1185,7 @@ Partial Public Class J07035F画
         End If
 
         J001421.Text = StrConv(J001421.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001421.Text)) Then
+        If Not (Decimal.TryParse(J001421.Text, Nothing)) Then
             J001421.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1196,7 +1196,7 @@ Partial Public Class J07035F画
         End If
 
         J001521.Text = StrConv(J001521.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001521.Text)) Then
+        If Not (Decimal.TryParse(J001521.Text, Nothing)) Then
             J001521.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1209,7 +1209,7 @@ Partial Public Class J07035F画
         ' Fields ending in 22: J001122, J001222, J001422 and J001522. A bad field here gets focus
         ' only when all fields ending in 01 to 21 passed.
         J001122.Text = StrConv(J001122.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001122.Text)) Then
+        If Not (Decimal.TryParse(J001122.Text, Nothing)) Then
             J001122.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1220,7 +1220,7 @@ Partial Public Class J07035F画
         End If
 
         J001222.Text = StrConv(J001222.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001222.Text)) Then
+        If Not (Decimal.TryParse(J001222.Text, Nothing)) Then
             J001222.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1231,7 +1231,7 @@ Partial Public Class J07035F画
         End If
 
         J001422.Text = StrConv(J001422.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001422.Text)) Then
+        If Not (Decimal.TryParse(J001422.Text, Nothing)) Then
             J001422.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1242,7 +1242,7 @@ Partial Public Class J07035F画
         End If
 
         J001522.Text = StrConv(J001522.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001522.Text)) Then
+        If Not (Decimal.TryParse(J001522.Text, Nothing)) Then
             J001522.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1255,7 +1255,7 @@ Partial Public Class J07035F画
         ' Fields ending in 23: J001123, J001223, J001423 and J001523. A bad field here gets focus
         ' only when all fields ending in 01 to 22 passed.
         J001123.Text = StrConv(J001123.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001123.Text)) Then
+        If Not (Decimal.TryParse(J001123.Text, Nothing)) Then
             J001123.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1266,7 +1266,7 @@ Partial Public Class J07035F画
         End If
 
         J001223.Text = StrConv(J001223.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001223.Text)) Then
+        If Not (Decimal.TryParse(J001223.Text, Nothing)) Then
             J001223.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1277,7 +1277,7 @@ Partial Public Class J07035F画
         End If
 
         J001423.Text = StrConv(J001423.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001423.Text)) Then
+        If Not (Decimal.TryParse(J001423.Text, Nothing)) Then
             J001423.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1288,7 +1288,7 @@ Partial Public Class J07035F画
         End If
 
         J001523.Text = StrConv(J001523.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001523.Text)) Then
+        If Not (Decimal.TryParse(J001523.Text, Nothing)) Then
             J001523.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1301,7 +1301,7 @@ Partial Public Class J07035F画
         ' Fields ending in 24: J001124, J001224, J001424 and J001524. A bad field here gets focus
         ' only when all fields ending in 01 to 23 passed.
         J001124.Text = StrConv(J001124.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001124.Text)) Then
+        If Not (Decimal.TryParse(J001124.Text, Nothing)) Then
             J001124.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1312,7 +1312,7 @@ Partial Public Class J07035F画
         End If
 
         J001224.Text = StrConv(J001224.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001224.Text)) Then
+        If Not (Decimal.TryParse(J001224.Text, Nothing)) Then
             J001224.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1323,7 +1323,7 @@ Partial Public Class J07035F画
         End If
 
         J001424.Text = StrConv(J001424.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001424.Text)) Then
+        If Not (Decimal.TryParse(J001424.Text, Nothing)) Then
             J001424.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1334,7 +1334,7 @@ Partial Public Class J07035F画
         End If
 
         J001524.Text = StrConv(J001524.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001524.Text)) Then
+        If Not (Decimal.TryParse(J001524.Text, Nothing)) Then
             J001524.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1347,7 +1347,7 @@ Partial Public Class J07035F画
         ' Fields ending in 25: J001125, J001225, J001425 and J001525. A bad field here gets focus
         ' only when all fields ending in 01 to 24 passed.
         J001125.Text = StrConv(J001125.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001125.Text)) Then
+        If Not (Decimal.TryParse(J001125.Text, Nothing)) Then
             J001125.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1358,7 +1358,7 @@ Partial Public Class J07035F画
         End If
 
         J001225.Text = StrConv(J001225.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001225.Text)) Then
+        If Not (Decimal.TryParse(J001225.Text, Nothing)) Then
             J001225.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1369,7 +1369,7 @@ Partial Public Class J07035F画
         End If
 
         J001425.Text = StrConv(J001425.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001425.Text)) Then
+        If Not (Decimal.TryParse(J001425.Text, Nothing)) Then
             J001425.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1380,7 +1380,7 @@ Partial Public Class J07035F画
         End If
 
         J001525.Text = StrConv(J001525.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001525.Text)) Then
+        If Not (Decimal.TryParse(J001525.Text, Nothing)) Then
             J001525.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1393,7 +1393,7 @@ Partial Public Class J07035F画
         ' Fields ending in 26: J001126, J001226, J001426 and J001526. A bad field here gets focus
         ' only when all fields ending in 01 to 25 passed.
         J001126.Text = StrConv(J001126.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001126.Text)) Then
+        If Not (Decimal.TryParse(J001126.Text, Nothing)) Then
             J001126.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1404,7 +1404,7 @@ Partial Public Class J07035F画
         End If
 
         J001226.Text = StrConv(J001226.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001226.Text)) Then
+        If Not (Decimal.TryParse(J001226.Text, Nothing)) Then
             J001226.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1415,7 +1415,7 @@ Partial Public Class J07035F画
         End If
 
         J001426.Text = StrConv(J001426.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001426.Text)) Then
+        If Not (Decimal.TryParse(J001426.Text, Nothing)) Then
             J001426.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1426,7 +1426,7 @@ Partial Public Class J07035F画
         End If
 
         J001526.Text = StrConv(J001526.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001526.Text)) Then
+        If Not (Decimal.TryParse(J001526.Text, Nothing)) Then
             J001526.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1439,7 +1439,7 @@ Partial Public Class J07035F画
         ' Fields ending in 27: J001127, J001227, J001427 and J001527. A bad field here gets focus
         ' only when all fields ending in 01 to 26 passed.
         J001127.Text = StrConv(J001127.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001127.Text)) Then
+        If Not (Decimal.TryParse(J001127.Text, Nothing)) Then
             J001127.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1450,7 +1450,7 @@ Partial Public Class J07035F画
         End If
 
         J001227.Text = StrConv(J001227.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001227.Text)) Then
+        If Not (Decimal.TryParse(J001227.Text, Nothing)) Then
             J001227.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1461,7 +1461,7 @@ Partial Public Class J07035F画
         End If
 
         J001427.Text = StrConv(J001427.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001427.Text)) Then
+        If Not (Decimal.TryParse(J001427.Text, Nothing)) Then
             J001427.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1472,7 +1472,7 @@ Partial Public Class J07035F画
         End If
 
         J001527.Text = StrConv(J001527.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001527.Text)) Then
+        If Not (Decimal.TryParse(J001527.Text, Nothing)) Then
             J001527.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1485,7 +1485,7 @@ Partial Public Class J07035F画
         ' Fields ending in 28: J001128, J001228, J001428 and J001528. A bad field here gets focus
         ' only when all fields ending in 01 to 27 passed.
         J001128.Text = StrConv(J001128.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001128.Text)) Then
+        If Not (Decimal.TryParse(J001128.Text, Nothing)) Then
             J001128.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1496,7 +1496,7 @@ Partial Public Class J07035F画
         End If
 
         J001228.Text = StrConv(J001228.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001228.Text)) Then
+        If Not (Decimal.TryParse(J001228.Text, Nothing)) Then
             J001228.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1507,7 +1507,7 @@ Partial Public Class J07035F画
         End If
 
         J001428.Text = StrConv(J001428.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001428.Text)) Then
+        If Not (Decimal.TryParse(J001428.Text, Nothing)) Then
             J001428.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1518,7 +1518,7 @@ Partial Public Class J07035F画
         End If
 
         J001528.Text = StrConv(J001528.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001528.Text)) Then
+        If Not (Decimal.TryParse(J001528.Text, Nothing)) Then
             J001528.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1531,7 +1531,7 @@ Partial Public Class J07035F画
         ' Fields ending in 29: J001129, J001229, J001429 and J001529. A bad field here gets focus
         ' only when all fields ending in 01 to 28 passed.
         J001129.Text = StrConv(J001129.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001129.Text)) Then
+        If Not (Decimal.TryParse(J001129.Text, Nothing)) Then
             J001129.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1542,7 +1542,7 @@ Partial Public Class J07035F画
         End If
 
         J001229.Text = StrConv(J001229.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001229.Text)) Then
+        If Not (Decimal.TryParse(J001229.Text, Nothing)) Then
             J001229.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1553,7 +1553,7 @@ Partial Public Class J07035F画
         End If
 
         J001429.Text = StrConv(J001429.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001429.Text)) Then
+        If Not (Decimal.TryParse(J001429.Text, Nothing)) Then
             J001429.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1564,7 +1564,7 @@ Partial Public Class J07035F画
         End If
 
         J001529.Text = StrConv(J001529.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001529.Text)) Then
+        If Not (Decimal.TryParse(J001529.Text, Nothing)) Then
             J001529.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1577,7 +1577,7 @@ Partial Public Class J07035F画
         ' Fields ending in 30: J001130, J001230, J001430 and J001530. A bad field here gets focus
         ' only when all fields ending in 01 to 29 passed.
         J001130.Text = StrConv(J001130.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001130.Text)) Then
+        If Not (Decimal.TryParse(J001130.Text, Nothing)) Then
             J001130.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1588,7 +1588,7 @@ Partial Public Class J07035F画
         End If
 
         J001230.Text = StrConv(J001230.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001230.Text)) Then
+        If Not (Decimal.TryParse(J001230.Text, Nothing)) Then
             J001230.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1599,7 +1599,7 @@ Partial Public Class J07035F画
         End If
 
         J001430.Text = StrConv(J001430.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001430.Text)) Then
+        If Not (Decimal.TryParse(J001430.Text, Nothing)) Then
             J001430.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1610,7 +1610,7 @@ Partial Public Class J07035F画
         End If
 
         J001530.Text = StrConv(J001530.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001530.Text)) Then
+        If Not (Decimal.TryParse(J001530.Text, Nothing)) Then
             J001530.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1623,7 +1623,7 @@ Partial Public Class J07035F画
         ' Fields ending in 31: J001131, J001231, J001431 and J001531. A bad field here gets focus
         ' only when all fields ending in 01 to 30 passed.
         J001131.Text = StrConv(J001131.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001131.Text)) Then
+        If Not (Decimal.TryParse(J001131.Text, Nothing)) Then
             J001131.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1634,7 +1634,7 @@ Partial Public Class J07035F画
         End If
 
         J001231.Text = StrConv(J001231.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001231.Text)) Then
+        If Not (Decimal.TryParse(J001231.Text, Nothing)) Then
             J001231.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1645,7 +1645,7 @@ Partial Public Class J07035F画
         End If
 
         J001431.Text = StrConv(J001431.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001431.Text)) Then
+        If Not (Decimal.TryParse(J001431.Text, Nothing)) Then
             J001431.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1656,7 +1656,7 @@ Partial Public Class J07035F画
         End If
 
         J001531.Text = StrConv(J001531.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001531.Text)) Then
+        If Not (Decimal.TryParse(J001531.Text, Nothing)) Then
             J001531.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1669,7 +1669,7 @@ Partial Public Class J07035F画
         ' Fields ending in 32: J001132, J001232, J001432 and J001532. A bad field here gets focus
         ' only when all fields ending in 01 to 31 passed.
         J001132.Text = StrConv(J001132.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001132.Text)) Then
+        If Not (Decimal.TryParse(J001132.Text, Nothing)) Then
             J001132.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1680,7 +1680,7 @@ Partial Public Class J07035F画
         End If
 
         J001232.Text = StrConv(J001232.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001232.Text)) Then
+        If Not (Decimal.TryParse(J001232.Text, Nothing)) Then
             J001232.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1691,7 +1691,7 @@ Partial Public Class J07035F画
         End If
 
         J001432.Text = StrConv(J001432.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001432.Text)) Then
+        If Not (Decimal.TryParse(J001432.Text, Nothing)) Then
             J001432.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1702,7 +1702,7 @@ Partial Public Class J07035F画
         End If
 
         J001532.Text = StrConv(J001532.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001532.Text)) Then
+        If Not (Decimal.TryParse(J001532.Text, Nothing)) Then
             J001532.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1715,7 +1715,7 @@ Partial Public Class J07035F画
         ' Fields ending in 33: J001133, J001233, J001433 and J001533. A bad field here gets focus
         ' only when all fields ending in 01 to 32 passed.
         J001133.Text = StrConv(J001133.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001133.Text)) Then
+        If Not (Decimal.TryParse(J001133.Text, Nothing)) Then
             J001133.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1726,7 +1726,7 @@ Partial Public Class J07035F画
         End If
 
         J001233.Text = StrConv(J001233.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001233.Text)) Then
+        If Not (Decimal.TryParse(J001233.Text, Nothing)) Then
             J001233.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1737,7 +1737,7 @@ Partial Public Class J07035F画
         End If
 
         J001433.Text = StrConv(J001433.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001433.Text)) Then
+        If Not (Decimal.TryParse(J001433.Text, Nothing)) Then
             J001433.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1748,7 +1748,7 @@ Partial Public Class J07035F画
         End If
 
         J001533.Text = StrConv(J001533.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001533.Text)) Then
+        If Not (Decimal.TryParse(J001533.Text, Nothing)) Then
             J001533.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1761,7 +1761,7 @@ Partial Public Class J07035F画
         ' Fields ending in 34: J001134, J001234, J001434 and J001534. A bad field here gets focus
         ' only when all fields ending in 01 to 33 passed.
         J001134.Text = StrConv(J001134.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001134.Text)) Then
+        If Not (Decimal.TryParse(J001134.Text, Nothing)) Then
             J001134.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1772,7 +1772,7 @@ Partial Public Class J07035F画
         End If
 
         J001234.Text = StrConv(J001234.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001234.Text)) Then
+        If Not (Decimal.TryParse(J001234.Text, Nothing)) Then
             J001234.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1783,7 +1783,7 @@ Partial Public Class J07035F画
         End If
 
         J001434.Text = StrConv(J001434.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001434.Text)) Then
+        If Not (Decimal.TryParse(J001434.Text, Nothing)) Then
             J001434.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1794,7 +1794,7 @@ Partial Public Class J07035F画
         End If
 
         J001534.Text = StrConv(J001534.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001534.Text)) Then
+        If Not (Decimal.TryParse(J001534.Text, Nothing)) Then
             J001534.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1807,7 +1807,7 @@ Partial Public Class J07035F画
         ' Fields ending in 35: J001135, J001235, J001435 and J001535. A bad field here gets focus
         ' only when all fields ending in 01 to 34 passed.
         J001135.Text = StrConv(J001135.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001135.Text)) Then
+        If Not (Decimal.TryParse(J001135.Text, Nothing)) Then
             J001135.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1818,7 +1818,7 @@ Partial Public Class J07035F画
         End If
 
         J001235.Text = StrConv(J001235.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001235.Text)) Then
+        If Not (Decimal.TryParse(J001235.Text, Nothing)) Then
             J001235.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1829,7 +1829,7 @@ Partial Public Class J07035F画
         End If
 
         J001435.Text = StrConv(J001435.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001435.Text)) Then
+        If Not (Decimal.TryParse(J001435.Text, Nothing)) Then
             J001435.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1840,7 +1840,7 @@ Partial Public Class J07035F画
         End If
 
         J001535.Text = StrConv(J001535.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001535.Text)) Then
+        If Not (Decimal.TryParse(J001535.Text, Nothing)) Then
             J001535.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1854,7 +1854,7 @@ Partial Public Class J07035F画
         ' field here gets focus only when every earlier field passed. J001536 is therefore the
         ' lowest-priority focus target on the page.
         J001136.Text = StrConv(J001136.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001136.Text)) Then
+        If Not (Decimal.TryParse(J001136.Text, Nothing)) Then
             J001136.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1865,7 +1865,7 @@ Partial Public Class J07035F画
         End If
 
         J001236.Text = StrConv(J001236.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001236.Text)) Then
+        If Not (Decimal.TryParse(J001236.Text, Nothing)) Then
             J001236.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1876,7 +1876,7 @@ Partial Public Class J07035F画
         End If
 
         J001436.Text = StrConv(J001436.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001436.Text)) Then
+        If Not (Decimal.TryParse(J001436.Text, Nothing)) Then
             J001436.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True
@@ -1887,7 +1887,7 @@ Partial Public Class J07035F画
         End If
 
         J001536.Text = StrConv(J001536.Text, VbStrConv.Narrow)
-        If Not (IsNumeric(J001536.Text)) Then
+        If Not (Decimal.TryParse(J001536.Text, Nothing)) Then
             J001536.Text = 0
             If Err_Flg = False Then
                 Err_Flg = True

@@ -22,8 +22,8 @@ Partial Public Class J07036画
 
         ' This test relies on the half-width conversion just above it. Full-width digits such as
         ' "１２３" only count as numeric after they are narrowed to "123". An empty box also fails
-        ' IsNumeric, so a blank field is treated as invalid and reset to zero.
-        If Not IsNumeric(J0011.Text) Then
+        ' Decimal.TryParse, so a blank field is treated as invalid and reset to zero.
+        If Not Decimal.TryParse(J0011.Text, Nothing) Then
             ' The Integer 0 is implicitly converted to the string "0". The bad entry is replaced,
             ' not kept, and the user sees zero in the box after the postback.
             J0011.Text = 0
@@ -52,7 +52,7 @@ Partial Public Class J07036画
         ' own block, placed where its focus priority should fall.
         J0012.Text = StrConv(J0012.Text, VbStrConv.Narrow) '半角変換
 
-        If Not IsNumeric(J0012.Text) Then
+        If Not Decimal.TryParse(J0012.Text, Nothing) Then
             J0012.Text = 0
             If Errflag = False Then
                 Errflag = True
@@ -64,7 +64,7 @@ Partial Public Class J07036画
 
         J0015.Text = StrConv(J0015.Text, VbStrConv.Narrow) '半角変換
 
-        If Not IsNumeric(J0015.Text) Then
+        If Not Decimal.TryParse(J0015.Text, Nothing) Then
             J0015.Text = 0
             If Errflag = False Then
                 Errflag = True
@@ -76,7 +76,7 @@ Partial Public Class J07036画
 
         J0016.Text = StrConv(J0016.Text, VbStrConv.Narrow) '半角変換
 
-        If Not IsNumeric(J0016.Text) Then
+        If Not Decimal.TryParse(J0016.Text, Nothing) Then
             J0016.Text = 0
             If Errflag = False Then
                 Errflag = True
@@ -88,7 +88,7 @@ Partial Public Class J07036画
 
         J0017.Text = StrConv(J0017.Text, VbStrConv.Narrow) '半角変換
 
-        If Not IsNumeric(J0017.Text) Then
+        If Not Decimal.TryParse(J0017.Text, Nothing) Then
             J0017.Text = 0
             If Errflag = False Then
                 Errflag = True
@@ -100,7 +100,7 @@ Partial Public Class J07036画
 
         J0031.Text = StrConv(J0031.Text, VbStrConv.Narrow) '半角変換
 
-        If Not IsNumeric(J0031.Text) Then
+        If Not Decimal.TryParse(J0031.Text, Nothing) Then
             J0031.Text = 0
             If Errflag = False Then
                 Errflag = True
@@ -112,7 +112,7 @@ Partial Public Class J07036画
 
         J0032.Text = StrConv(J0032.Text, VbStrConv.Narrow) '半角変換
 
-        If Not IsNumeric(J0032.Text) Then
+        If Not Decimal.TryParse(J0032.Text, Nothing) Then
             J0032.Text = 0
             If Errflag = False Then
                 Errflag = True
@@ -124,7 +124,7 @@ Partial Public Class J07036画
 
         J0035.Text = StrConv(J0035.Text, VbStrConv.Narrow) '半角変換
 
-        If Not IsNumeric(J0035.Text) Then
+        If Not Decimal.TryParse(J0035.Text, Nothing) Then
             J0035.Text = 0
             If Errflag = False Then
                 Errflag = True
@@ -136,7 +136,7 @@ Partial Public Class J07036画
 
         J0036.Text = StrConv(J0036.Text, VbStrConv.Narrow) '半角変換
 
-        If Not IsNumeric(J0036.Text) Then
+        If Not Decimal.TryParse(J0036.Text, Nothing) Then
             J0036.Text = 0
             If Errflag = False Then
                 Errflag = True
@@ -148,7 +148,7 @@ Partial Public Class J07036画
 
         J0037.Text = StrConv(J0037.Text, VbStrConv.Narrow) '半角変換
 
-        If Not IsNumeric(J0037.Text) Then
+        If Not Decimal.TryParse(J0037.Text, Nothing) Then
             J0037.Text = 0
             If Errflag = False Then
                 Errflag = True
@@ -160,7 +160,7 @@ Partial Public Class J07036画
 
         J0051.Text = StrConv(J0051.Text, VbStrConv.Narrow) '半角変換
 
-        If Not IsNumeric(J0051.Text) Then
+        If Not Decimal.TryParse(J0051.Text, Nothing) Then
             J0051.Text = 0
             If Errflag = False Then
                 Errflag = True
@@ -172,7 +172,7 @@ Partial Public Class J07036画
 
         J0052.Text = StrConv(J0052.Text, VbStrConv.Narrow) '半角変換
 
-        If Not IsNumeric(J0052.Text) Then
+        If Not Decimal.TryParse(J0052.Text, Nothing) Then
             J0052.Text = 0
             If Errflag = False Then
                 Errflag = True
@@ -184,7 +184,7 @@ Partial Public Class J07036画
 
         J0055.Text = StrConv(J0055.Text, VbStrConv.Narrow) '半角変換
 
-        If Not IsNumeric(J0055.Text) Then
+        If Not Decimal.TryParse(J0055.Text, Nothing) Then
             J0055.Text = 0
             If Errflag = False Then
                 Errflag = True
@@ -196,7 +196,7 @@ Partial Public Class J07036画
 
         J0056.Text = StrConv(J0056.Text, VbStrConv.Narrow) '半角変換
 
-        If Not IsNumeric(J0056.Text) Then
+        If Not Decimal.TryParse(J0056.Text, Nothing) Then
             J0056.Text = 0
             If Errflag = False Then
                 Errflag = True
@@ -208,7 +208,7 @@ Partial Public Class J07036画
 
         J0057.Text = StrConv(J0057.Text, VbStrConv.Narrow) '半角変換
 
-        If Not IsNumeric(J0057.Text) Then
+        If Not Decimal.TryParse(J0057.Text, Nothing) Then
             J0057.Text = 0
             If Errflag = False Then
                 Errflag = True
@@ -220,7 +220,7 @@ Partial Public Class J07036画
 
         J0071.Text = StrConv(J0071.Text, VbStrConv.Narrow) '半角変換
 
-        If Not IsNumeric(J0071.Text) Then
+        If Not Decimal.TryParse(J0071.Text, Nothing) Then
             J0071.Text = 0
             If Errflag = False Then
                 Errflag = True
@@ -232,7 +232,7 @@ Partial Public Class J07036画
 
         J0072.Text = StrConv(J0072.Text, VbStrConv.Narrow) '半角変換
 
-        If Not IsNumeric(J0072.Text) Then
+        If Not Decimal.TryParse(J0072.Text, Nothing) Then
             J0072.Text = 0
             If Errflag = False Then
                 Errflag = True
@@ -244,7 +244,7 @@ Partial Public Class J07036画
 
         J0075.Text = StrConv(J0075.Text, VbStrConv.Narrow) '半角変換
 
-        If Not IsNumeric(J0075.Text) Then
+        If Not Decimal.TryParse(J0075.Text, Nothing) Then
             J0075.Text = 0
             If Errflag = False Then
                 Errflag = True
@@ -256,7 +256,7 @@ Partial Public Class J07036画
 
         J0076.Text = StrConv(J0076.Text, VbStrConv.Narrow) '半角変換
 
-        If Not IsNumeric(J0076.Text) Then
+        If Not Decimal.TryParse(J0076.Text, Nothing) Then
             J0076.Text = 0
             If Errflag = False Then
                 Errflag = True
@@ -268,7 +268,7 @@ Partial Public Class J07036画
 
         J0091.Text = StrConv(J0091.Text, VbStrConv.Narrow) '半角変換
 
-        If Not IsNumeric(J0091.Text) Then
+        If Not Decimal.TryParse(J0091.Text, Nothing) Then
             J0091.Text = 0
             If Errflag = False Then
                 Errflag = True
@@ -280,7 +280,7 @@ Partial Public Class J07036画
 
         J0092.Text = StrConv(J0092.Text, VbStrConv.Narrow) '半角変換
 
-        If Not IsNumeric(J0092.Text) Then
+        If Not Decimal.TryParse(J0092.Text, Nothing) Then
             J0092.Text = 0
             If Errflag = False Then
                 Errflag = True
@@ -292,7 +292,7 @@ Partial Public Class J07036画
 
         J0095.Text = StrConv(J0095.Text, VbStrConv.Narrow) '半角変換
 
-        If Not IsNumeric(J0095.Text) Then
+        If Not Decimal.TryParse(J0095.Text, Nothing) Then
             J0095.Text = 0
             If Errflag = False Then
                 Errflag = True
@@ -304,7 +304,7 @@ Partial Public Class J07036画
 
         J0096.Text = StrConv(J0096.Text, VbStrConv.Narrow) '半角変換
 
-        If Not IsNumeric(J0096.Text) Then
+        If Not Decimal.TryParse(J0096.Text, Nothing) Then
             J0096.Text = 0
             If Errflag = False Then
                 Errflag = True
@@ -316,7 +316,7 @@ Partial Public Class J07036画
 
         J0111.Text = StrConv(J0111.Text, VbStrConv.Narrow) '半角変換
 
-        If Not IsNumeric(J0111.Text) Then
+        If Not Decimal.TryParse(J0111.Text, Nothing) Then
             J0111.Text = 0
             If Errflag = False Then
                 Errflag = True
@@ -328,7 +328,7 @@ Partial Public Class J07036画
 
         J0112.Text = StrConv(J0112.Text, VbStrConv.Narrow) '半角変換
 
-        If Not IsNumeric(J0112.Text) Then
+        If Not Decimal.TryParse(J0112.Text, Nothing) Then
             J0112.Text = 0
             If Errflag = False Then
                 Errflag = True
@@ -340,7 +340,7 @@ Partial Public Class J07036画
 
         J0115.Text = StrConv(J0115.Text, VbStrConv.Narrow) '半角変換
 
-        If Not IsNumeric(J0115.Text) Then
+        If Not Decimal.TryParse(J0115.Text, Nothing) Then
             J0115.Text = 0
             If Errflag = False Then
                 Errflag = True
@@ -352,7 +352,7 @@ Partial Public Class J07036画
 
         J0116.Text = StrConv(J0116.Text, VbStrConv.Narrow) '半角変換
 
-        If Not IsNumeric(J0116.Text) Then
+        If Not Decimal.TryParse(J0116.Text, Nothing) Then
             J0116.Text = 0
             If Errflag = False Then
                 Errflag = True
@@ -364,7 +364,7 @@ Partial Public Class J07036画
 
         J0131.Text = StrConv(J0131.Text, VbStrConv.Narrow) '半角変換
 
-        If Not IsNumeric(J0131.Text) Then
+        If Not Decimal.TryParse(J0131.Text, Nothing) Then
             J0131.Text = 0
             If Errflag = False Then
                 Errflag = True
@@ -376,7 +376,7 @@ Partial Public Class J07036画
 
         J0132.Text = StrConv(J0132.Text, VbStrConv.Narrow) '半角変換
 
-        If Not IsNumeric(J0132.Text) Then
+        If Not Decimal.TryParse(J0132.Text, Nothing) Then
             J0132.Text = 0
             If Errflag = False Then
                 Errflag = True
@@ -388,7 +388,7 @@ Partial Public Class J07036画
 
         J0135.Text = StrConv(J0135.Text, VbStrConv.Narrow) '半角変換
 
-        If Not IsNumeric(J0135.Text) Then
+        If Not Decimal.TryParse(J0135.Text, Nothing) Then
             J0135.Text = 0
             If Errflag = False Then
                 Errflag = True
@@ -400,7 +400,7 @@ Partial Public Class J07036画
 
         J0136.Text = StrConv(J0136.Text, VbStrConv.Narrow) '半角変換
 
-        If Not IsNumeric(J0136.Text) Then
+        If Not Decimal.TryParse(J0136.Text, Nothing) Then
             J0136.Text = 0
             If Errflag = False Then
                 Errflag = True
@@ -412,7 +412,7 @@ Partial Public Class J07036画
 
         J0137.Text = StrConv(J0137.Text, VbStrConv.Narrow) '半角変換
 
-        If Not IsNumeric(J0137.Text) Then
+        If Not Decimal.TryParse(J0137.Text, Nothing) Then
             J0137.Text = 0
             If Errflag = False Then
                 Errflag = True
@@ -424,7 +424,7 @@ Partial Public Class J07036画
 
         J0141.Text = StrConv(J0141.Text, VbStrConv.Narrow) '半角変換
 
-        If Not IsNumeric(J0141.Text) Then
+        If Not Decimal.TryParse(J0141.Text, Nothing) Then
             J0141.Text = 0
             If Errflag = False Then
                 Errflag = True
@@ -436,7 +436,7 @@ Partial Public Class J07036画
 
         J0142.Text = StrConv(J0142.Text, VbStrConv.Narrow) '半角変換
 
-        If Not IsNumeric(J0142.Text) Then
+        If Not Decimal.TryParse(J0142.Text, Nothing) Then
             J0142.Text = 0
             If Errflag = False Then
                 Errflag = True
@@ -448,7 +448,7 @@ Partial Public Class J07036画
 
         J0145.Text = StrConv(J0145.Text, VbStrConv.Narrow) '半角変換
 
-        If Not IsNumeric(J0145.Text) Then
+        If Not Decimal.TryParse(J0145.Text, Nothing) Then
             J0145.Text = 0
             If Errflag = False Then
                 Errflag = True
@@ -460,7 +460,7 @@ Partial Public Class J07036画
 
         J0146.Text = StrConv(J0146.Text, VbStrConv.Narrow) '半角変換
 
-        If Not IsNumeric(J0146.Text) Then
+        If Not Decimal.TryParse(J0146.Text, Nothing) Then
             J0146.Text = 0
             If Errflag = False Then
                 Errflag = True
@@ -472,7 +472,7 @@ Partial Public Class J07036画
 
         J0147.Text = StrConv(J0147.Text, VbStrConv.Narrow) '半角変換
 
-        If Not IsNumeric(J0147.Text) Then
+        If Not Decimal.TryParse(J0147.Text, Nothing) Then
             J0147.Text = 0
             If Errflag = False Then
                 Errflag = True
@@ -484,7 +484,7 @@ Partial Public Class J07036画
 
         J0161.Text = StrConv(J0161.Text, VbStrConv.Narrow) '半角変換
 
-        If Not IsNumeric(J0161.Text) Then
+        If Not Decimal.TryParse(J0161.Text, Nothing) Then
             J0161.Text = 0
             If Errflag = False Then
                 Errflag = True
@@ -496,7 +496,7 @@ Partial Public Class J07036画
 
         J0162.Text = StrConv(J0162.Text, VbStrConv.Narrow) '半角変換
 
-        If Not IsNumeric(J0162.Text) Then
+        If Not Decimal.TryParse(J0162.Text, Nothing) Then
             J0162.Text = 0
             If Errflag = False Then
                 Errflag = True
@@ -508,7 +508,7 @@ Partial Public Class J07036画
 
         J0165.Text = StrConv(J0165.Text, VbStrConv.Narrow) '半角変換
 
-        If Not IsNumeric(J0165.Text) Then
+        If Not Decimal.TryParse(J0165.Text, Nothing) Then
             J0165.Text = 0
             If Errflag = False Then
                 Errflag = True
@@ -520,7 +520,7 @@ Partial Public Class J07036画
 
         J0166.Text = StrConv(J0166.Text, VbStrConv.Narrow) '半角変換
 
-        If Not IsNumeric(J0166.Text) Then
+        If Not Decimal.TryParse(J0166.Text, Nothing) Then
             J0166.Text = 0
             If Errflag = False Then
                 Errflag = True
@@ -532,7 +532,7 @@ Partial Public Class J07036画
 
         J0167.Text = StrConv(J0167.Text, VbStrConv.Narrow) '半角変換
 
-        If Not IsNumeric(J0167.Text) Then
+        If Not Decimal.TryParse(J0167.Text, Nothing) Then
             J0167.Text = 0
             If Errflag = False Then
                 Errflag = True
@@ -544,7 +544,7 @@ Partial Public Class J07036画
 
         J0171.Text = StrConv(J0171.Text, VbStrConv.Narrow) '半角変換
 
-        If Not IsNumeric(J0171.Text) Then
+        If Not Decimal.TryParse(J0171.Text, Nothing) Then
             J0171.Text = 0
             If Errflag = False Then
                 Errflag = True
@@ -556,7 +556,7 @@ Partial Public Class J07036画
 
         J0172.Text = StrConv(J0172.Text, VbStrConv.Narrow) '半角変換
 
-        If Not IsNumeric(J0172.Text) Then
+        If Not Decimal.TryParse(J0172.Text, Nothing) Then
             J0172.Text = 0
             If Errflag = False Then
                 Errflag = True
@@ -568,7 +568,7 @@ Partial Public Class J07036画
 
         J0175.Text = StrConv(J0175.Text, VbStrConv.Narrow) '半角変換
 
-        If Not IsNumeric(J0175.Text) Then
+        If Not Decimal.TryParse(J0175.Text, Nothing) Then
             J0175.Text = 0
             If Errflag = False Then
                 Errflag = True
@@ -580,7 +580,7 @@ Partial Public Class J07036画
 
         J0176.Text = StrConv(J0176.Text, VbStrConv.Narrow) '半角変換
 
-        If Not IsNumeric(J0176.Text) Then
+        If Not Decimal.TryParse(J0176.Text, Nothing) Then
             J0176.Text = 0
             If Errflag = False Then
                 Errflag = True
@@ -592,7 +592,7 @@ Partial Public Class J07036画
 
         J0177.Text = StrConv(J0177.Text, VbStrConv.Narrow) '半角変換
 
-        If Not IsNumeric(J0177.Text) Then
+        If Not Decimal.TryParse(J0177.Text, Nothing) Then
             J0177.Text = 0
             If Errflag = False Then
                 Errflag = True

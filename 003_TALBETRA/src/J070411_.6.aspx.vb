@@ -27,9 +27,9 @@ Partial Public Class J070411画
         ' commas and periods reach the numeric test and the parse as half-width characters. The
         ' converted text is written back, so the user sees the half-width form.
         J0011.Text = StrConv(J0011.Text, VbStrConv.Narrow)          'J0011.Text半角変換
-        ' IsNumeric returns False for an empty string. A blank field is therefore treated as
+        ' Decimal.TryParse returns False for an empty string. A blank field is therefore treated as
         ' invalid: it is set to 0 and can become the focus target.
-        If IsNumeric(J0011.Text) = False Then
+        If Decimal.TryParse(J0011.Text, Nothing) = False Then
             ' The user's entry is replaced, not kept. Because "0" is numeric, this field passes
             ' the next check even if the user changes nothing.
             J0011.Text = CStr(0)
@@ -52,7 +52,7 @@ Partial Public Class J070411画
         ' Same steps as J0011. The blocks differ only in the control they use, and that control
         ' must appear in all four places in its block.
         J0012.Text = StrConv(J0012.Text, VbStrConv.Narrow)          'J0012.Text半角変換
-        If IsNumeric(J0012.Text) = False Then
+        If Decimal.TryParse(J0012.Text, Nothing) = False Then
             J0012.Text = CStr(0)
             If errFlg = False Then
                 errFlg = True
@@ -63,7 +63,7 @@ Partial Public Class J070411画
         End If
 
         J0015.Text = StrConv(J0015.Text, VbStrConv.Narrow)          'J0015.Text半角変換
-        If IsNumeric(J0015.Text) = False Then
+        If Decimal.TryParse(J0015.Text, Nothing) = False Then
             J0015.Text = CStr(0)
             If errFlg = False Then
                 errFlg = True
@@ -74,7 +74,7 @@ Partial Public Class J070411画
         End If
 
         J0016.Text = StrConv(J0016.Text, VbStrConv.Narrow)          'J0016.Text半角変換
-        If IsNumeric(J0016.Text) = False Then
+        If Decimal.TryParse(J0016.Text, Nothing) = False Then
             J0016.Text = CStr(0)
             If errFlg = False Then
                 errFlg = True
@@ -85,7 +85,7 @@ Partial Public Class J070411画
         End If
 
         J0017.Text = StrConv(J0017.Text, VbStrConv.Narrow)          'J0017.Text半角変換
-        If IsNumeric(J0017.Text) = False Then
+        If Decimal.TryParse(J0017.Text, Nothing) = False Then
             J0017.Text = CStr(0)
             If errFlg = False Then
                 errFlg = True
@@ -96,7 +96,7 @@ Partial Public Class J070411画
         End If
 
         J0031.Text = StrConv(J0031.Text, VbStrConv.Narrow)          'J0031.Text半角変換
-        If IsNumeric(J0031.Text) = False Then
+        If Decimal.TryParse(J0031.Text, Nothing) = False Then
             J0031.Text = CStr(0)
             If errFlg = False Then
                 errFlg = True
@@ -107,7 +107,7 @@ Partial Public Class J070411画
         End If
 
         J0032.Text = StrConv(J0032.Text, VbStrConv.Narrow)          'J0032.Text半角変換
-        If IsNumeric(J0032.Text) = False Then
+        If Decimal.TryParse(J0032.Text, Nothing) = False Then
             J0032.Text = CStr(0)
             If errFlg = False Then
                 errFlg = True
@@ -118,7 +118,7 @@ Partial Public Class J070411画
         End If
 
         J0035.Text = StrConv(J0035.Text, VbStrConv.Narrow)          'J0035.Text半角変換
-        If IsNumeric(J0035.Text) = False Then
+        If Decimal.TryParse(J0035.Text, Nothing) = False Then
             J0035.Text = CStr(0)
             If errFlg = False Then
                 errFlg = True
@@ -129,7 +129,7 @@ Partial Public Class J070411画
         End If
 
         J0036.Text = StrConv(J0036.Text, VbStrConv.Narrow)          'J0036.Text半角変換
-        If IsNumeric(J0036.Text) = False Then
+        If Decimal.TryParse(J0036.Text, Nothing) = False Then
             J0036.Text = CStr(0)
             If errFlg = False Then
                 errFlg = True
@@ -140,7 +140,7 @@ Partial Public Class J070411画
         End If
 
         J0037.Text = StrConv(J0037.Text, VbStrConv.Narrow)          'J0037.Text半角変換
-        If IsNumeric(J0037.Text) = False Then
+        If Decimal.TryParse(J0037.Text, Nothing) = False Then
             J0037.Text = CStr(0)
             If errFlg = False Then
                 errFlg = True
@@ -151,7 +151,7 @@ Partial Public Class J070411画
         End If
 
         J0051.Text = StrConv(J0051.Text, VbStrConv.Narrow)          'J0051.Text半角変換
-        If IsNumeric(J0051.Text) = False Then
+        If Decimal.TryParse(J0051.Text, Nothing) = False Then
             J0051.Text = CStr(0)
             If errFlg = False Then
                 errFlg = True
@@ -162,7 +162,7 @@ Partial Public Class J070411画
         End If
 
         J0052.Text = StrConv(J0052.Text, VbStrConv.Narrow)          'J0052.Text半角変換
-        If IsNumeric(J0052.Text) = False Then
+        If Decimal.TryParse(J0052.Text, Nothing) = False Then
             J0052.Text = CStr(0)
             If errFlg = False Then
                 errFlg = True
@@ -173,7 +173,7 @@ Partial Public Class J070411画
         End If
 
         J0055.Text = StrConv(J0055.Text, VbStrConv.Narrow)          'J0055.Text半角変換
-        If IsNumeric(J0055.Text) = False Then
+        If Decimal.TryParse(J0055.Text, Nothing) = False Then
             J0055.Text = CStr(0)
             If errFlg = False Then
                 errFlg = True
@@ -184,7 +184,7 @@ Partial Public Class J070411画
         End If
 
         J0056.Text = StrConv(J0056.Text, VbStrConv.Narrow)          'J0056.Text半角変換
-        If IsNumeric(J0056.Text) = False Then
+        If Decimal.TryParse(J0056.Text, Nothing) = False Then
             J0056.Text = CStr(0)
             If errFlg = False Then
                 errFlg = True
@@ -195,7 +195,7 @@ Partial Public Class J070411画
         End If
 
         J0057.Text = StrConv(J0057.Text, VbStrConv.Narrow)          'J0057.Text半角変換
-        If IsNumeric(J0057.Text) = False Then
+        If Decimal.TryParse(J0057.Text, Nothing) = False Then
             J0057.Text = CStr(0)
             If errFlg = False Then
                 errFlg = True
@@ -206,7 +206,7 @@ Partial Public Class J070411画
         End If
 
         J0071.Text = StrConv(J0071.Text, VbStrConv.Narrow)          'J0071.Text半角変換
-        If IsNumeric(J0071.Text) = False Then
+        If Decimal.TryParse(J0071.Text, Nothing) = False Then
             J0071.Text = CStr(0)
             If errFlg = False Then
                 errFlg = True
@@ -217,7 +217,7 @@ Partial Public Class J070411画
         End If
 
         J0072.Text = StrConv(J0072.Text, VbStrConv.Narrow)          'J0072.Text半角変換
-        If IsNumeric(J0072.Text) = False Then
+        If Decimal.TryParse(J0072.Text, Nothing) = False Then
             J0072.Text = CStr(0)
             If errFlg = False Then
                 errFlg = True
@@ -228,7 +228,7 @@ Partial Public Class J070411画
         End If
 
         J0075.Text = StrConv(J0075.Text, VbStrConv.Narrow)          'J0075.Text半角変換
-        If IsNumeric(J0075.Text) = False Then
+        If Decimal.TryParse(J0075.Text, Nothing) = False Then
             J0075.Text = CStr(0)
             If errFlg = False Then
                 errFlg = True
@@ -239,7 +239,7 @@ Partial Public Class J070411画
         End If
 
         J0076.Text = StrConv(J0076.Text, VbStrConv.Narrow)          'J0076.Text半角変換
-        If IsNumeric(J0076.Text) = False Then
+        If Decimal.TryParse(J0076.Text, Nothing) = False Then
             J0076.Text = CStr(0)
             If errFlg = False Then
                 errFlg = True
@@ -250,7 +250,7 @@ Partial Public Class J070411画
         End If
 
         J0091.Text = StrConv(J0091.Text, VbStrConv.Narrow)          'J0091.Text半角変換
-        If IsNumeric(J0091.Text) = False Then
+        If Decimal.TryParse(J0091.Text, Nothing) = False Then
             J0091.Text = CStr(0)
             If errFlg = False Then
                 errFlg = True
@@ -261,7 +261,7 @@ Partial Public Class J070411画
         End If
 
         J0092.Text = StrConv(J0092.Text, VbStrConv.Narrow)          'J0092.Text半角変換
-        If IsNumeric(J0092.Text) = False Then
+        If Decimal.TryParse(J0092.Text, Nothing) = False Then
             J0092.Text = CStr(0)
             If errFlg = False Then
                 errFlg = True
@@ -272,7 +272,7 @@ Partial Public Class J070411画
         End If
 
         J0095.Text = StrConv(J0095.Text, VbStrConv.Narrow)          'J0095.Text半角変換
-        If IsNumeric(J0095.Text) = False Then
+        If Decimal.TryParse(J0095.Text, Nothing) = False Then
             J0095.Text = CStr(0)
             If errFlg = False Then
                 errFlg = True
@@ -283,7 +283,7 @@ Partial Public Class J070411画
         End If
 
         J0096.Text = StrConv(J0096.Text, VbStrConv.Narrow)          'J0096.Text半角変換
-        If IsNumeric(J0096.Text) = False Then
+        If Decimal.TryParse(J0096.Text, Nothing) = False Then
             J0096.Text = CStr(0)
             If errFlg = False Then
                 errFlg = True
@@ -294,7 +294,7 @@ Partial Public Class J070411画
         End If
 
         J0111.Text = StrConv(J0111.Text, VbStrConv.Narrow)          'J0111.Text半角変換
-        If IsNumeric(J0111.Text) = False Then
+        If Decimal.TryParse(J0111.Text, Nothing) = False Then
             J0111.Text = CStr(0)
             If errFlg = False Then
                 errFlg = True
@@ -305,7 +305,7 @@ Partial Public Class J070411画
         End If
 
         J0112.Text = StrConv(J0112.Text, VbStrConv.Narrow)          'J0112.Text半角変換
-        If IsNumeric(J0112.Text) = False Then
+        If Decimal.TryParse(J0112.Text, Nothing) = False Then
             J0112.Text = CStr(0)
             If errFlg = False Then
                 errFlg = True
@@ -316,7 +316,7 @@ Partial Public Class J070411画
         End If
 
         J0115.Text = StrConv(J0115.Text, VbStrConv.Narrow)          'J0115.Text半角変換
-        If IsNumeric(J0115.Text) = False Then
+        If Decimal.TryParse(J0115.Text, Nothing) = False Then
             J0115.Text = CStr(0)
             If errFlg = False Then
                 errFlg = True
@@ -327,7 +327,7 @@ Partial Public Class J070411画
         End If
 
         J0116.Text = StrConv(J0116.Text, VbStrConv.Narrow)          'J0116.Text半角変換
-        If IsNumeric(J0116.Text) = False Then
+        If Decimal.TryParse(J0116.Text, Nothing) = False Then
             J0116.Text = CStr(0)
             If errFlg = False Then
                 errFlg = True
@@ -338,7 +338,7 @@ Partial Public Class J070411画
         End If
 
         J0131.Text = StrConv(J0131.Text, VbStrConv.Narrow)          'J0131.Text半角変換
-        If IsNumeric(J0131.Text) = False Then
+        If Decimal.TryParse(J0131.Text, Nothing) = False Then
             J0131.Text = CStr(0)
             If errFlg = False Then
                 errFlg = True
@@ -349,7 +349,7 @@ Partial Public Class J070411画
         End If
 
         J0132.Text = StrConv(J0132.Text, VbStrConv.Narrow)          'J0132.Text半角変換
-        If IsNumeric(J0132.Text) = False Then
+        If Decimal.TryParse(J0132.Text, Nothing) = False Then
             J0132.Text = CStr(0)
             If errFlg = False Then
                 errFlg = True
@@ -360,7 +360,7 @@ Partial Public Class J070411画
         End If
 
         J0135.Text = StrConv(J0135.Text, VbStrConv.Narrow)          'J0135.Text半角変換
-        If IsNumeric(J0135.Text) = False Then
+        If Decimal.TryParse(J0135.Text, Nothing) = False Then
             J0135.Text = CStr(0)
             If errFlg = False Then
                 errFlg = True
@@ -371,7 +371,7 @@ Partial Public Class J070411画
         End If
 
         J0136.Text = StrConv(J0136.Text, VbStrConv.Narrow)          'J0136.Text半角変換
-        If IsNumeric(J0136.Text) = False Then
+        If Decimal.TryParse(J0136.Text, Nothing) = False Then
             J0136.Text = CStr(0)
             If errFlg = False Then
                 errFlg = True
@@ -382,7 +382,7 @@ Partial Public Class J070411画
         End If
 
         J0137.Text = StrConv(J0137.Text, VbStrConv.Narrow)          'J0137.Text半角変換
-        If IsNumeric(J0137.Text) = False Then
+        If Decimal.TryParse(J0137.Text, Nothing) = False Then
             J0137.Text = CStr(0)
             If errFlg = False Then
                 errFlg = True
@@ -393,7 +393,7 @@ Partial Public Class J070411画
         End If
 
         J0141.Text = StrConv(J0141.Text, VbStrConv.Narrow)          'J0141.Text半角変換
-        If IsNumeric(J0141.Text) = False Then
+        If Decimal.TryParse(J0141.Text, Nothing) = False Then
             J0141.Text = CStr(0)
             If errFlg = False Then
                 errFlg = True
@@ -404,7 +404,7 @@ Partial Public Class J070411画
         End If
 
         J0142.Text = StrConv(J0142.Text, VbStrConv.Narrow)          'J0142.Text半角変換
-        If IsNumeric(J0142.Text) = False Then
+        If Decimal.TryParse(J0142.Text, Nothing) = False Then
             J0142.Text = CStr(0)
             If errFlg = False Then
                 errFlg = True
@@ -415,7 +415,7 @@ Partial Public Class J070411画
         End If
 
         J0145.Text = StrConv(J0145.Text, VbStrConv.Narrow)          'J0145.Text半角変換
-        If IsNumeric(J0145.Text) = False Then
+        If Decimal.TryParse(J0145.Text, Nothing) = False Then
             J0145.Text = CStr(0)
             If errFlg = False Then
                 errFlg = True
@@ -426,7 +426,7 @@ Partial Public Class J070411画
         End If
 
         J0146.Text = StrConv(J0146.Text, VbStrConv.Narrow)          'J0146.Text半角変換
-        If IsNumeric(J0146.Text) = False Then
+        If Decimal.TryParse(J0146.Text, Nothing) = False Then
             J0146.Text = CStr(0)
             If errFlg = False Then
                 errFlg = True
@@ -437,7 +437,7 @@ Partial Public Class J070411画
         End If
 
         J0147.Text = StrConv(J0147.Text, VbStrConv.Narrow)          'J0147.Text半角変換
-        If IsNumeric(J0147.Text) = False Then
+        If Decimal.TryParse(J0147.Text, Nothing) = False Then
             J0147.Text = CStr(0)
             If errFlg = False Then
                 errFlg = True
@@ -448,7 +448,7 @@ Partial Public Class J070411画
         End If
 
         J0161.Text = StrConv(J0161.Text, VbStrConv.Narrow)          'J0161.Text半角変換
-        If IsNumeric(J0161.Text) = False Then
+        If Decimal.TryParse(J0161.Text, Nothing) = False Then
             J0161.Text = CStr(0)
             If errFlg = False Then
                 errFlg = True
@@ -459,7 +459,7 @@ Partial Public Class J070411画
         End If
 
         J0162.Text = StrConv(J0162.Text, VbStrConv.Narrow)          'J0162.Text半角変換
-        If IsNumeric(J0162.Text) = False Then
+        If Decimal.TryParse(J0162.Text, Nothing) = False Then
             J0162.Text = CStr(0)
             If errFlg = False Then
                 errFlg = True
@@ -470,7 +470,7 @@ Partial Public Class J070411画
         End If
 
         J0165.Text = StrConv(J0165.Text, VbStrConv.Narrow)          'J0165.Text半角変換
-        If IsNumeric(J0165.Text) = False Then
+        If Decimal.TryParse(J0165.Text, Nothing) = False Then
             J0165.Text = CStr(0)
             If errFlg = False Then
                 errFlg = True
@@ -481,7 +481,7 @@ Partial Public Class J070411画
         End If
 
         J0166.Text = StrConv(J0166.Text, VbStrConv.Narrow)          'J0166.Text半角変換
-        If IsNumeric(J0166.Text) = False Then
+        If Decimal.TryParse(J0166.Text, Nothing) = False Then
             J0166.Text = CStr(0)
             If errFlg = False Then
                 errFlg = True
@@ -492,7 +492,7 @@ Partial Public Class J070411画
         End If
 
         J0167.Text = StrConv(J0167.Text, VbStrConv.Narrow)          'J0167.Text半角変換
-        If IsNumeric(J0167.Text) = False Then
+        If Decimal.TryParse(J0167.Text, Nothing) = False Then
             J0167.Text = CStr(0)
             If errFlg = False Then
                 errFlg = True
@@ -503,7 +503,7 @@ Partial Public Class J070411画
         End If
 
         J0171.Text = StrConv(J0171.Text, VbStrConv.Narrow)          'J0171.Text半角変換
-        If IsNumeric(J0171.Text) = False Then
+        If Decimal.TryParse(J0171.Text, Nothing) = False Then
             J0171.Text = CStr(0)
             If errFlg = False Then
                 errFlg = True
@@ -514,7 +514,7 @@ Partial Public Class J070411画
         End If
 
         J0172.Text = StrConv(J0172.Text, VbStrConv.Narrow)          'J0172.Text半角変換
-        If IsNumeric(J0172.Text) = False Then
+        If Decimal.TryParse(J0172.Text, Nothing) = False Then
             J0172.Text = CStr(0)
             If errFlg = False Then
                 errFlg = True
@@ -525,7 +525,7 @@ Partial Public Class J070411画
         End If
 
         J0175.Text = StrConv(J0175.Text, VbStrConv.Narrow)          'J0175.Text半角変換
-        If IsNumeric(J0175.Text) = False Then
+        If Decimal.TryParse(J0175.Text, Nothing) = False Then
             J0175.Text = CStr(0)
             If errFlg = False Then
                 errFlg = True
@@ -536,7 +536,7 @@ Partial Public Class J070411画
         End If
 
         J0176.Text = StrConv(J0176.Text, VbStrConv.Narrow)          'J0176.Text半角変換
-        If IsNumeric(J0176.Text) = False Then
+        If Decimal.TryParse(J0176.Text, Nothing) = False Then
             J0176.Text = CStr(0)
             If errFlg = False Then
                 errFlg = True
@@ -547,7 +547,7 @@ Partial Public Class J070411画
         End If
 
         J0177.Text = StrConv(J0177.Text, VbStrConv.Narrow)          'J0177.Text半角変換
-        If IsNumeric(J0177.Text) = False Then
+        If Decimal.TryParse(J0177.Text, Nothing) = False Then
             J0177.Text = CStr(0)
             If errFlg = False Then
                 errFlg = True

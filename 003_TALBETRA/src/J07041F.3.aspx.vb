@@ -28,7 +28,7 @@ Partial Public Class J07041F画
         ' treated as an error, the same as text that is not a number. Text with group separators
         ' such as "1,234,567" passes, and that is how a field already formatted by an earlier run
         ' passes again on the next postback.
-        If IsNumeric(J001101.Text) = False Then
+        If Decimal.TryParse(J001101.Text, Nothing) = False Then
             ' The Integer 0 is written into Text as "0", which is the same string the format below
             ' gives for a zero amount. A field reset here passes unchanged the next time this
             ' method runs. The user's original entry is not kept anywhere, so after this line only
@@ -61,7 +61,7 @@ Partial Public Class J07041F画
         ' failure here is reset but takes the focus only if every field checked earlier passed.
         ' Each later block follows this pattern, so the focus target is decided purely by the
         ' order of the blocks in this method.
-        If IsNumeric(J001201.Text) = False Then
+        If Decimal.TryParse(J001201.Text, Nothing) = False Then
             J001201.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -72,7 +72,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001401.Text = StrConv(J001401.Text, VbStrConv.Narrow)
-        If IsNumeric(J001401.Text) = False Then
+        If Decimal.TryParse(J001401.Text, Nothing) = False Then
             J001401.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -83,7 +83,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001501.Text = StrConv(J001501.Text, VbStrConv.Narrow)
-        If IsNumeric(J001501.Text) = False Then
+        If Decimal.TryParse(J001501.Text, Nothing) = False Then
             J001501.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -94,7 +94,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001601.Text = StrConv(J001601.Text, VbStrConv.Narrow)
-        If IsNumeric(J001601.Text) = False Then
+        If Decimal.TryParse(J001601.Text, Nothing) = False Then
             J001601.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -108,7 +108,7 @@ Partial Public Class J07041F画
         ' From here on, the fields with suffix 02 are checked in the same name order as suffix 01:
         ' J0011, J0012, J0014, J0015, then J0016. Reordering these blocks changes which field
         ' receives the focus when several entries are invalid.
-        If IsNumeric(J001102.Text) = False Then
+        If Decimal.TryParse(J001102.Text, Nothing) = False Then
             J001102.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -119,7 +119,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001202.Text = StrConv(J001202.Text, VbStrConv.Narrow)
-        If IsNumeric(J001202.Text) = False Then
+        If Decimal.TryParse(J001202.Text, Nothing) = False Then
             J001202.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -130,7 +130,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001402.Text = StrConv(J001402.Text, VbStrConv.Narrow)
-        If IsNumeric(J001402.Text) = False Then
+        If Decimal.TryParse(J001402.Text, Nothing) = False Then
             J001402.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -141,7 +141,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001502.Text = StrConv(J001502.Text, VbStrConv.Narrow)
-        If IsNumeric(J001502.Text) = False Then
+        If Decimal.TryParse(J001502.Text, Nothing) = False Then
             J001502.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -152,7 +152,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001602.Text = StrConv(J001602.Text, VbStrConv.Narrow)
-        If IsNumeric(J001602.Text) = False Then
+        If Decimal.TryParse(J001602.Text, Nothing) = False Then
             J001602.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -166,7 +166,7 @@ Partial Public Class J07041F画
         ' Suffix 03 fields begin here. The order within a suffix and the order of the suffixes
         ' together decide the focus target, so a new block must be placed where its field should
         ' rank for focus, not just added at the end.
-        If IsNumeric(J001103.Text) = False Then
+        If Decimal.TryParse(J001103.Text, Nothing) = False Then
             J001103.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -177,7 +177,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001203.Text = StrConv(J001203.Text, VbStrConv.Narrow)
-        If IsNumeric(J001203.Text) = False Then
+        If Decimal.TryParse(J001203.Text, Nothing) = False Then
             J001203.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -188,7 +188,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001403.Text = StrConv(J001403.Text, VbStrConv.Narrow)
-        If IsNumeric(J001403.Text) = False Then
+        If Decimal.TryParse(J001403.Text, Nothing) = False Then
             J001403.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -199,7 +199,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001503.Text = StrConv(J001503.Text, VbStrConv.Narrow)
-        If IsNumeric(J001503.Text) = False Then
+        If Decimal.TryParse(J001503.Text, Nothing) = False Then
             J001503.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -210,7 +210,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001603.Text = StrConv(J001603.Text, VbStrConv.Narrow)
-        If IsNumeric(J001603.Text) = False Then
+        If Decimal.TryParse(J001603.Text, Nothing) = False Then
             J001603.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -221,7 +221,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001104.Text = StrConv(J001104.Text, VbStrConv.Narrow)
-        If IsNumeric(J001104.Text) = False Then
+        If Decimal.TryParse(J001104.Text, Nothing) = False Then
             J001104.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -232,7 +232,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001204.Text = StrConv(J001204.Text, VbStrConv.Narrow)
-        If IsNumeric(J001204.Text) = False Then
+        If Decimal.TryParse(J001204.Text, Nothing) = False Then
             J001204.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -243,7 +243,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001404.Text = StrConv(J001404.Text, VbStrConv.Narrow)
-        If IsNumeric(J001404.Text) = False Then
+        If Decimal.TryParse(J001404.Text, Nothing) = False Then
             J001404.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -254,7 +254,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001504.Text = StrConv(J001504.Text, VbStrConv.Narrow)
-        If IsNumeric(J001504.Text) = False Then
+        If Decimal.TryParse(J001504.Text, Nothing) = False Then
             J001504.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -265,7 +265,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001604.Text = StrConv(J001604.Text, VbStrConv.Narrow)
-        If IsNumeric(J001604.Text) = False Then
+        If Decimal.TryParse(J001604.Text, Nothing) = False Then
             J001604.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -276,7 +276,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001105.Text = StrConv(J001105.Text, VbStrConv.Narrow)
-        If IsNumeric(J001105.Text) = False Then
+        If Decimal.TryParse(J001105.Text, Nothing) = False Then
             J001105.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -287,7 +287,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001205.Text = StrConv(J001205.Text, VbStrConv.Narrow)
-        If IsNumeric(J001205.Text) = False Then
+        If Decimal.TryParse(J001205.Text, Nothing) = False Then
             J001205.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -298,7 +298,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001405.Text = StrConv(J001405.Text, VbStrConv.Narrow)
-        If IsNumeric(J001405.Text) = False Then
+        If Decimal.TryParse(J001405.Text, Nothing) = False Then
             J001405.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -309,7 +309,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001505.Text = StrConv(J001505.Text, VbStrConv.Narrow)
-        If IsNumeric(J001505.Text) = False Then
+        If Decimal.TryParse(J001505.Text, Nothing) = False Then
             J001505.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -320,7 +320,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001605.Text = StrConv(J001605.Text, VbStrConv.Narrow)
-        If IsNumeric(J001605.Text) = False Then
+        If Decimal.TryParse(J001605.Text, Nothing) = False Then
             J001605.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -331,7 +331,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001106.Text = StrConv(J001106.Text, VbStrConv.Narrow)
-        If IsNumeric(J001106.Text) = False Then
+        If Decimal.TryParse(J001106.Text, Nothing) = False Then
             J001106.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -342,7 +342,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001206.Text = StrConv(J001206.Text, VbStrConv.Narrow)
-        If IsNumeric(J001206.Text) = False Then
+        If Decimal.TryParse(J001206.Text, Nothing) = False Then
             J001206.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -353,7 +353,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001406.Text = StrConv(J001406.Text, VbStrConv.Narrow)
-        If IsNumeric(J001406.Text) = False Then
+        If Decimal.TryParse(J001406.Text, Nothing) = False Then
             J001406.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -364,7 +364,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001506.Text = StrConv(J001506.Text, VbStrConv.Narrow)
-        If IsNumeric(J001506.Text) = False Then
+        If Decimal.TryParse(J001506.Text, Nothing) = False Then
             J001506.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -375,7 +375,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001606.Text = StrConv(J001606.Text, VbStrConv.Narrow)
-        If IsNumeric(J001606.Text) = False Then
+        If Decimal.TryParse(J001606.Text, Nothing) = False Then
             J001606.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -386,7 +386,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001107.Text = StrConv(J001107.Text, VbStrConv.Narrow)
-        If IsNumeric(J001107.Text) = False Then
+        If Decimal.TryParse(J001107.Text, Nothing) = False Then
             J001107.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -397,7 +397,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001207.Text = StrConv(J001207.Text, VbStrConv.Narrow)
-        If IsNumeric(J001207.Text) = False Then
+        If Decimal.TryParse(J001207.Text, Nothing) = False Then
             J001207.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -408,7 +408,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001407.Text = StrConv(J001407.Text, VbStrConv.Narrow)
-        If IsNumeric(J001407.Text) = False Then
+        If Decimal.TryParse(J001407.Text, Nothing) = False Then
             J001407.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -419,7 +419,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001507.Text = StrConv(J001507.Text, VbStrConv.Narrow)
-        If IsNumeric(J001507.Text) = False Then
+        If Decimal.TryParse(J001507.Text, Nothing) = False Then
             J001507.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -430,7 +430,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001607.Text = StrConv(J001607.Text, VbStrConv.Narrow)
-        If IsNumeric(J001607.Text) = False Then
+        If Decimal.TryParse(J001607.Text, Nothing) = False Then
             J001607.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -441,7 +441,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001108.Text = StrConv(J001108.Text, VbStrConv.Narrow)
-        If IsNumeric(J001108.Text) = False Then
+        If Decimal.TryParse(J001108.Text, Nothing) = False Then
             J001108.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -452,7 +452,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001208.Text = StrConv(J001208.Text, VbStrConv.Narrow)
-        If IsNumeric(J001208.Text) = False Then
+        If Decimal.TryParse(J001208.Text, Nothing) = False Then
             J001208.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -463,7 +463,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001408.Text = StrConv(J001408.Text, VbStrConv.Narrow)
-        If IsNumeric(J001408.Text) = False Then
+        If Decimal.TryParse(J001408.Text, Nothing) = False Then
             J001408.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -474,7 +474,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001508.Text = StrConv(J001508.Text, VbStrConv.Narrow)
-        If IsNumeric(J001508.Text) = False Then
+        If Decimal.TryParse(J001508.Text, Nothing) = False Then
             J001508.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -485,7 +485,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001608.Text = StrConv(J001608.Text, VbStrConv.Narrow)
-        If IsNumeric(J001608.Text) = False Then
+        If Decimal.TryParse(J001608.Text, Nothing) = False Then
             J001608.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -496,7 +496,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001109.Text = StrConv(J001109.Text, VbStrConv.Narrow)
-        If IsNumeric(J001109.Text) = False Then
+        If Decimal.TryParse(J001109.Text, Nothing) = False Then
             J001109.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -507,7 +507,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001209.Text = StrConv(J001209.Text, VbStrConv.Narrow)
-        If IsNumeric(J001209.Text) = False Then
+        If Decimal.TryParse(J001209.Text, Nothing) = False Then
             J001209.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -518,7 +518,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001409.Text = StrConv(J001409.Text, VbStrConv.Narrow)
-        If IsNumeric(J001409.Text) = False Then
+        If Decimal.TryParse(J001409.Text, Nothing) = False Then
             J001409.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -529,7 +529,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001509.Text = StrConv(J001509.Text, VbStrConv.Narrow)
-        If IsNumeric(J001509.Text) = False Then
+        If Decimal.TryParse(J001509.Text, Nothing) = False Then
             J001509.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -540,7 +540,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001609.Text = StrConv(J001609.Text, VbStrConv.Narrow)
-        If IsNumeric(J001609.Text) = False Then
+        If Decimal.TryParse(J001609.Text, Nothing) = False Then
             J001609.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -551,7 +551,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001110.Text = StrConv(J001110.Text, VbStrConv.Narrow)
-        If IsNumeric(J001110.Text) = False Then
+        If Decimal.TryParse(J001110.Text, Nothing) = False Then
             J001110.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -562,7 +562,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001210.Text = StrConv(J001210.Text, VbStrConv.Narrow)
-        If IsNumeric(J001210.Text) = False Then
+        If Decimal.TryParse(J001210.Text, Nothing) = False Then
             J001210.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -573,7 +573,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001410.Text = StrConv(J001410.Text, VbStrConv.Narrow)
-        If IsNumeric(J001410.Text) = False Then
+        If Decimal.TryParse(J001410.Text, Nothing) = False Then
             J001410.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -584,7 +584,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001510.Text = StrConv(J001510.Text, VbStrConv.Narrow)
-        If IsNumeric(J001510.Text) = False Then
+        If Decimal.TryParse(J001510.Text, Nothing) = False Then
             J001510.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -595,7 +595,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001610.Text = StrConv(J001610.Text, VbStrConv.Narrow)
-        If IsNumeric(J001610.Text) = False Then
+        If Decimal.TryParse(J001610.Text, Nothing) = False Then
             J001610.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -606,7 +606,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001111.Text = StrConv(J001111.Text, VbStrConv.Narrow)
-        If IsNumeric(J001111.Text) = False Then
+        If Decimal.TryParse(J001111.Text, Nothing) = False Then
             J001111.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -617,7 +617,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001211.Text = StrConv(J001211.Text, VbStrConv.Narrow)
-        If IsNumeric(J001211.Text) = False Then
+        If Decimal.TryParse(J001211.Text, Nothing) = False Then
             J001211.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -628,7 +628,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001411.Text = StrConv(J001411.Text, VbStrConv.Narrow)
-        If IsNumeric(J001411.Text) = False Then
+        If Decimal.TryParse(J001411.Text, Nothing) = False Then
             J001411.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -639,7 +639,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001511.Text = StrConv(J001511.Text, VbStrConv.Narrow)
-        If IsNumeric(J001511.Text) = False Then
+        If Decimal.TryParse(J001511.Text, Nothing) = False Then
             J001511.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -650,7 +650,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001611.Text = StrConv(J001611.Text, VbStrConv.Narrow)
-        If IsNumeric(J001611.Text) = False Then
+        If Decimal.TryParse(J001611.Text, Nothing) = False Then
             J001611.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -661,7 +661,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001112.Text = StrConv(J001112.Text, VbStrConv.Narrow)
-        If IsNumeric(J001112.Text) = False Then
+        If Decimal.TryParse(J001112.Text, Nothing) = False Then
             J001112.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -672,7 +672,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001212.Text = StrConv(J001212.Text, VbStrConv.Narrow)
-        If IsNumeric(J001212.Text) = False Then
+        If Decimal.TryParse(J001212.Text, Nothing) = False Then
             J001212.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -683,7 +683,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001412.Text = StrConv(J001412.Text, VbStrConv.Narrow)
-        If IsNumeric(J001412.Text) = False Then
+        If Decimal.TryParse(J001412.Text, Nothing) = False Then
             J001412.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -694,7 +694,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001512.Text = StrConv(J001512.Text, VbStrConv.Narrow)
-        If IsNumeric(J001512.Text) = False Then
+        If Decimal.TryParse(J001512.Text, Nothing) = False Then
             J001512.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -705,7 +705,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001612.Text = StrConv(J001612.Text, VbStrConv.Narrow)
-        If IsNumeric(J001612.Text) = False Then
+        If Decimal.TryParse(J001612.Text, Nothing) = False Then
             J001612.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -716,7 +716,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001113.Text = StrConv(J001113.Text, VbStrConv.Narrow)
-        If IsNumeric(J001113.Text) = False Then
+        If Decimal.TryParse(J001113.Text, Nothing) = False Then
             J001113.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -727,7 +727,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001213.Text = StrConv(J001213.Text, VbStrConv.Narrow)
-        If IsNumeric(J001213.Text) = False Then
+        If Decimal.TryParse(J001213.Text, Nothing) = False Then
             J001213.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -738,7 +738,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001413.Text = StrConv(J001413.Text, VbStrConv.Narrow)
-        If IsNumeric(J001413.Text) = False Then
+        If Decimal.TryParse(J001413.Text, Nothing) = False Then
             J001413.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -749,7 +749,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001513.Text = StrConv(J001513.Text, VbStrConv.Narrow)
-        If IsNumeric(J001513.Text) = False Then
+        If Decimal.TryParse(J001513.Text, Nothing) = False Then
             J001513.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -760,7 +760,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001613.Text = StrConv(J001613.Text, VbStrConv.Narrow)
-        If IsNumeric(J001613.Text) = False Then
+        If Decimal.TryParse(J001613.Text, Nothing) = False Then
             J001613.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -771,7 +771,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001114.Text = StrConv(J001114.Text, VbStrConv.Narrow)
-        If IsNumeric(J001114.Text) = False Then
+        If Decimal.TryParse(J001114.Text, Nothing) = False Then
             J001114.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -782,7 +782,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001214.Text = StrConv(J001214.Text, VbStrConv.Narrow)
-        If IsNumeric(J001214.Text) = False Then
+        If Decimal.TryParse(J001214.Text, Nothing) = False Then
             J001214.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -793,7 +793,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001414.Text = StrConv(J001414.Text, VbStrConv.Narrow)
-        If IsNumeric(J001414.Text) = False Then
+        If Decimal.TryParse(J001414.Text, Nothing) = False Then
             J001414.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -804,7 +804,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001514.Text = StrConv(J001514.Text, VbStrConv.Narrow)
-        If IsNumeric(J001514.Text) = False Then
+        If Decimal.TryParse(J001514.Text, Nothing) = False Then
             J001514.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -815,7 +815,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001614.Text = StrConv(J001614.Text, VbStrConv.Narrow)
-        If IsNumeric(J001614.Text) = False Then
+        If Decimal.TryParse(J001614.Text, Nothing) = False Then
             J001614.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -826,7 +826,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001115.Text = StrConv(J001115.Text, VbStrConv.Narrow)
-        If IsNumeric(J001115.Text) = False Then
+        If Decimal.TryParse(J001115.Text, Nothing) = False Then
             J001115.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -837,7 +837,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001215.Text = StrConv(J001215.Text, VbStrConv.Narrow)
-        If IsNumeric(J001215.Text) = False Then
+        If Decimal.TryParse(J001215.Text, Nothing) = False Then
             J001215.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -848,7 +848,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001415.Text = StrConv(J001415.Text, VbStrConv.Narrow)
-        If IsNumeric(J001415.Text) = False Then
+        If Decimal.TryParse(J001415.Text, Nothing) = False Then
             J001415.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -859,7 +859,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001515.Text = StrConv(J001515.Text, VbStrConv.Narrow)
-        If IsNumeric(J001515.Text) = False Then
+        If Decimal.TryParse(J001515.Text, Nothing) = False Then
             J001515.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -870,7 +870,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001615.Text = StrConv(J001615.Text, VbStrConv.Narrow)
-        If IsNumeric(J001615.Text) = False Then
+        If Decimal.TryParse(J001615.Text, Nothing) = False Then
             J001615.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -881,7 +881,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001116.Text = StrConv(J001116.Text, VbStrConv.Narrow)
-        If IsNumeric(J001116.Text) = False Then
+        If Decimal.TryParse(J001116.Text, Nothing) = False Then
             J001116.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -892,7 +892,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001216.Text = StrConv(J001216.Text, VbStrConv.Narrow)
-        If IsNumeric(J001216.Text) = False Then
+        If Decimal.TryParse(J001216.Text, Nothing) = False Then
             J001216.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -903,7 +903,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001416.Text = StrConv(J001416.Text, VbStrConv.Narrow)
-        If IsNumeric(J001416.Text) = False Then
+        If Decimal.TryParse(J001416.Text, Nothing) = False Then
             J001416.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -914,7 +914,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001516.Text = StrConv(J001516.Text, VbStrConv.Narrow)
-        If IsNumeric(J001516.Text) = False Then
+        If Decimal.TryParse(J001516.Text, Nothing) = False Then
             J001516.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -925,7 +925,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001616.Text = StrConv(J001616.Text, VbStrConv.Narrow)
-        If IsNumeric(J001616.Text) = False Then
+        If Decimal.TryParse(J001616.Text, Nothing) = False Then
             J001616.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -936,7 +936,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001117.Text = StrConv(J001117.Text, VbStrConv.Narrow)
-        If IsNumeric(J001117.Text) = False Then
+        If Decimal.TryParse(J001117.Text, Nothing) = False Then
             J001117.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -947,7 +947,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001217.Text = StrConv(J001217.Text, VbStrConv.Narrow)
-        If IsNumeric(J001217.Text) = False Then
+        If Decimal.TryParse(J001217.Text, Nothing) = False Then
             J001217.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -958,7 +958,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001417.Text = StrConv(J001417.Text, VbStrConv.Narrow)
-        If IsNumeric(J001417.Text) = False Then
+        If Decimal.TryParse(J001417.Text, Nothing) = False Then
             J001417.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -969,7 +969,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001517.Text = StrConv(J001517.Text, VbStrConv.Narrow)
-        If IsNumeric(J001517.Text) = False Then
+        If Decimal.TryParse(J001517.Text, Nothing) = False Then
             J001517.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -980,7 +980,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001617.Text = StrConv(J001617.Text, VbStrConv.Narrow)
-        If IsNumeric(J001617.Text) = False Then
+        If Decimal.TryParse(J001617.Text, Nothing) = False Then
             J001617.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -991,7 +991,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001118.Text = StrConv(J001118.Text, VbStrConv.Narrow)
-        If IsNumeric(J001118.Text) = False Then
+        If Decimal.TryParse(J001118.Text, Nothing) = False Then
             J001118.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1002,7 +1002,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001218.Text = StrConv(J001218.Text, VbStrConv.Narrow)
-        If IsNumeric(J001218.Text) = False Then
+        If Decimal.TryParse(J001218.Text, Nothing) = False Then
             J001218.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1013,7 +1013,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001418.Text = StrConv(J001418.Text, VbStrConv.Narrow)
-        If IsNumeric(J001418.Text) = False Then
+        If Decimal.TryParse(J001418.Text, Nothing) = False Then
             J001418.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1024,7 +1024,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001518.Text = StrConv(J001518.Text, VbStrConv.Narrow)
-        If IsNumeric(J001518.Text) = False Then
+        If Decimal.TryParse(J001518.Text, Nothing) = False Then
             J001518.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1037,7 +1037,7 @@ Partial Public Class J07041F画
         J001618.Text = StrConv(J001618.Text, VbStrConv.Narrow)
         ' This is the last J0016 field that is checked. For every suffix after 18, each group has
         ' four fields instead of five.
-        If IsNumeric(J001618.Text) = False Then
+        If Decimal.TryParse(J001618.Text, Nothing) = False Then
             J001618.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1051,7 +1051,7 @@ Partial Public Class J07041F画
         ' From suffix 19 through 36, each suffix has only the J0011, J0012, J0014 and J0015
         ' fields. The checking and formatting rule is unchanged. Only the count of fields per
         ' suffix differs.
-        If IsNumeric(J001119.Text) = False Then
+        If Decimal.TryParse(J001119.Text, Nothing) = False Then
             J001119.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1062,7 +1062,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001219.Text = StrConv(J001219.Text, VbStrConv.Narrow)
-        If IsNumeric(J001219.Text) = False Then
+        If Decimal.TryParse(J001219.Text, Nothing) = False Then
             J001219.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1073,7 +1073,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001419.Text = StrConv(J001419.Text, VbStrConv.Narrow)
-        If IsNumeric(J001419.Text) = False Then
+        If Decimal.TryParse(J001419.Text, Nothing) = False Then
             J001419.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1084,7 +1084,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001519.Text = StrConv(J001519.Text, VbStrConv.Narrow)
-        If IsNumeric(J001519.Text) = False Then
+        If Decimal.TryParse(J001519.Text, Nothing) = False Then
             J001519.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1097,7 +1097,7 @@ Partial Public Class J07041F画
         J001120.Text = StrConv(J001120.Text, VbStrConv.Narrow)
         ' Suffix 20 starts directly after the J0015 field of suffix 19, following the four-field
         ' pattern that holds to the end.
-        If IsNumeric(J001120.Text) = False Then
+        If Decimal.TryParse(J001120.Text, Nothing) = False Then
             J001120.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1108,7 +1108,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001220.Text = StrConv(J001220.Text, VbStrConv.Narrow)
-        If IsNumeric(J001220.Text) = False Then
+        If Decimal.TryParse(J001220.Text, Nothing) = False Then
             J001220.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1119,7 +1119,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001420.Text = StrConv(J001420.Text, VbStrConv.Narrow)
-        If IsNumeric(J001420.Text) = False Then
+        If Decimal.TryParse(J001420.Text, Nothing) = False Then
             J001420.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1130,7 +1130,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001520.Text = StrConv(J001520.Text, VbStrConv.Narrow)
-        If IsNumeric(J001520.Text) = False Then
+        If Decimal.TryParse(J001520.Text, Nothing) = False Then
             J001520.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1141,7 +1141,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001121.Text = StrConv(J001121.Text, VbStrConv.Narrow)
-        If IsNumeric(J001121.Text) = False Then
+        If Decimal.TryParse(J001121.Text, Nothing) = False Then
             J001121.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1152,7 +1152,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001221.Text = StrConv(J001221.Text, VbStrConv.Narrow)
-        If IsNumeric(J001221.Text) = False Then
+        If Decimal.TryParse(J001221.Text, Nothing) = False Then
             J001221.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1163,7 +1163,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001421.Text = StrConv(J001421.Text, VbStrConv.Narrow)
-        If IsNumeric(J001421.Text) = False Then
+        If Decimal.TryParse(J001421.Text, Nothing) = False Then
             J001421.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1174,7 +1174,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001521.Text = StrConv(J001521.Text, VbStrConv.Narrow)
-        If IsNumeric(J001521.Text) = False Then
+        If Decimal.TryParse(J001521.Text, Nothing) = False Then
             J001521.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1185,7 +1185,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001122.Text = StrConv(J001122.Text, VbStrConv.Narrow)
-        If IsNumeric(J001122.Text) = False Then
+        If Decimal.TryParse(J001122.Text, Nothing) = False Then
             J001122.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1196,7 +1196,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001222.Text = StrConv(J001222.Text, VbStrConv.Narrow)
-        If IsNumeric(J001222.Text) = False Then
+        If Decimal.TryParse(J001222.Text, Nothing) = False Then
             J001222.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1207,7 +1207,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001422.Text = StrConv(J001422.Text, VbStrConv.Narrow)
-        If IsNumeric(J001422.Text) = False Then
+        If Decimal.TryParse(J001422.Text, Nothing) = False Then
             J001422.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1218,7 +1218,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001522.Text = StrConv(J001522.Text, VbStrConv.Narrow)
-        If IsNumeric(J001522.Text) = False Then
+        If Decimal.TryParse(J001522.Text, Nothing) = False Then
             J001522.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1229,7 +1229,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001123.Text = StrConv(J001123.Text, VbStrConv.Narrow)
-        If IsNumeric(J001123.Text) = False Then
+        If Decimal.TryParse(J001123.Text, Nothing) = False Then
             J001123.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1240,7 +1240,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001223.Text = StrConv(J001223.Text, VbStrConv.Narrow)
-        If IsNumeric(J001223.Text) = False Then
+        If Decimal.TryParse(J001223.Text, Nothing) = False Then
             J001223.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1251,7 +1251,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001423.Text = StrConv(J001423.Text, VbStrConv.Narrow)
-        If IsNumeric(J001423.Text) = False Then
+        If Decimal.TryParse(J001423.Text, Nothing) = False Then
             J001423.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1262,7 +1262,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001523.Text = StrConv(J001523.Text, VbStrConv.Narrow)
-        If IsNumeric(J001523.Text) = False Then
+        If Decimal.TryParse(J001523.Text, Nothing) = False Then
             J001523.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1273,7 +1273,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001124.Text = StrConv(J001124.Text, VbStrConv.Narrow)
-        If IsNumeric(J001124.Text) = False Then
+        If Decimal.TryParse(J001124.Text, Nothing) = False Then
             J001124.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1284,7 +1284,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001224.Text = StrConv(J001224.Text, VbStrConv.Narrow)
-        If IsNumeric(J001224.Text) = False Then
+        If Decimal.TryParse(J001224.Text, Nothing) = False Then
             J001224.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1295,7 +1295,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001424.Text = StrConv(J001424.Text, VbStrConv.Narrow)
-        If IsNumeric(J001424.Text) = False Then
+        If Decimal.TryParse(J001424.Text, Nothing) = False Then
             J001424.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1306,7 +1306,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001524.Text = StrConv(J001524.Text, VbStrConv.Narrow)
-        If IsNumeric(J001524.Text) = False Then
+        If Decimal.TryParse(J001524.Text, Nothing) = False Then
             J001524.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1317,7 +1317,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001125.Text = StrConv(J001125.Text, VbStrConv.Narrow)
-        If IsNumeric(J001125.Text) = False Then
+        If Decimal.TryParse(J001125.Text, Nothing) = False Then
             J001125.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1328,7 +1328,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001225.Text = StrConv(J001225.Text, VbStrConv.Narrow)
-        If IsNumeric(J001225.Text) = False Then
+        If Decimal.TryParse(J001225.Text, Nothing) = False Then
             J001225.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1339,7 +1339,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001425.Text = StrConv(J001425.Text, VbStrConv.Narrow)
-        If IsNumeric(J001425.Text) = False Then
+        If Decimal.TryParse(J001425.Text, Nothing) = False Then
             J001425.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1350,7 +1350,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001525.Text = StrConv(J001525.Text, VbStrConv.Narrow)
-        If IsNumeric(J001525.Text) = False Then
+        If Decimal.TryParse(J001525.Text, Nothing) = False Then
             J001525.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1361,7 +1361,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001126.Text = StrConv(J001126.Text, VbStrConv.Narrow)
-        If IsNumeric(J001126.Text) = False Then
+        If Decimal.TryParse(J001126.Text, Nothing) = False Then
             J001126.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1372,7 +1372,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001226.Text = StrConv(J001226.Text, VbStrConv.Narrow)
-        If IsNumeric(J001226.Text) = False Then
+        If Decimal.TryParse(J001226.Text, Nothing) = False Then
             J001226.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1383,7 +1383,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001426.Text = StrConv(J001426.Text, VbStrConv.Narrow)
-        If IsNumeric(J001426.Text) = False Then
+        If Decimal.TryParse(J001426.Text, Nothing) = False Then
             J001426.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1394,7 +1394,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001526.Text = StrConv(J001526.Text, VbStrConv.Narrow)
-        If IsNumeric(J001526.Text) = False Then
+        If Decimal.TryParse(J001526.Text, Nothing) = False Then
             J001526.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1405,7 +1405,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001127.Text = StrConv(J001127.Text, VbStrConv.Narrow)
-        If IsNumeric(J001127.Text) = False Then
+        If Decimal.TryParse(J001127.Text, Nothing) = False Then
             J001127.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1416,7 +1416,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001227.Text = StrConv(J001227.Text, VbStrConv.Narrow)
-        If IsNumeric(J001227.Text) = False Then
+        If Decimal.TryParse(J001227.Text, Nothing) = False Then
             J001227.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1427,7 +1427,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001427.Text = StrConv(J001427.Text, VbStrConv.Narrow)
-        If IsNumeric(J001427.Text) = False Then
+        If Decimal.TryParse(J001427.Text, Nothing) = False Then
             J001427.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1438,7 +1438,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001527.Text = StrConv(J001527.Text, VbStrConv.Narrow)
-        If IsNumeric(J001527.Text) = False Then
+        If Decimal.TryParse(J001527.Text, Nothing) = False Then
             J001527.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1449,7 +1449,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001128.Text = StrConv(J001128.Text, VbStrConv.Narrow)
-        If IsNumeric(J001128.Text) = False Then
+        If Decimal.TryParse(J001128.Text, Nothing) = False Then
             J001128.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1460,7 +1460,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001228.Text = StrConv(J001228.Text, VbStrConv.Narrow)
-        If IsNumeric(J001228.Text) = False Then
+        If Decimal.TryParse(J001228.Text, Nothing) = False Then
             J001228.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1471,7 +1471,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001428.Text = StrConv(J001428.Text, VbStrConv.Narrow)
-        If IsNumeric(J001428.Text) = False Then
+        If Decimal.TryParse(J001428.Text, Nothing) = False Then
             J001428.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1482,7 +1482,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001528.Text = StrConv(J001528.Text, VbStrConv.Narrow)
-        If IsNumeric(J001528.Text) = False Then
+        If Decimal.TryParse(J001528.Text, Nothing) = False Then
             J001528.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1493,7 +1493,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001129.Text = StrConv(J001129.Text, VbStrConv.Narrow)
-        If IsNumeric(J001129.Text) = False Then
+        If Decimal.TryParse(J001129.Text, Nothing) = False Then
             J001129.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1504,7 +1504,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001229.Text = StrConv(J001229.Text, VbStrConv.Narrow)
-        If IsNumeric(J001229.Text) = False Then
+        If Decimal.TryParse(J001229.Text, Nothing) = False Then
             J001229.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1515,7 +1515,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001429.Text = StrConv(J001429.Text, VbStrConv.Narrow)
-        If IsNumeric(J001429.Text) = False Then
+        If Decimal.TryParse(J001429.Text, Nothing) = False Then
             J001429.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1526,7 +1526,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001529.Text = StrConv(J001529.Text, VbStrConv.Narrow)
-        If IsNumeric(J001529.Text) = False Then
+        If Decimal.TryParse(J001529.Text, Nothing) = False Then
             J001529.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1537,7 +1537,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001130.Text = StrConv(J001130.Text, VbStrConv.Narrow)
-        If IsNumeric(J001130.Text) = False Then
+        If Decimal.TryParse(J001130.Text, Nothing) = False Then
             J001130.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1548,7 +1548,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001230.Text = StrConv(J001230.Text, VbStrConv.Narrow)
-        If IsNumeric(J001230.Text) = False Then
+        If Decimal.TryParse(J001230.Text, Nothing) = False Then
             J001230.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1559,7 +1559,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001430.Text = StrConv(J001430.Text, VbStrConv.Narrow)
-        If IsNumeric(J001430.Text) = False Then
+        If Decimal.TryParse(J001430.Text, Nothing) = False Then
             J001430.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1570,7 +1570,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001530.Text = StrConv(J001530.Text, VbStrConv.Narrow)
-        If IsNumeric(J001530.Text) = False Then
+        If Decimal.TryParse(J001530.Text, Nothing) = False Then
             J001530.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1581,7 +1581,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001131.Text = StrConv(J001131.Text, VbStrConv.Narrow)
-        If IsNumeric(J001131.Text) = False Then
+        If Decimal.TryParse(J001131.Text, Nothing) = False Then
             J001131.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1592,7 +1592,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001231.Text = StrConv(J001231.Text, VbStrConv.Narrow)
-        If IsNumeric(J001231.Text) = False Then
+        If Decimal.TryParse(J001231.Text, Nothing) = False Then
             J001231.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1603,7 +1603,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001431.Text = StrConv(J001431.Text, VbStrConv.Narrow)
-        If IsNumeric(J001431.Text) = False Then
+        If Decimal.TryParse(J001431.Text, Nothing) = False Then
             J001431.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1614,7 +1614,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001531.Text = StrConv(J001531.Text, VbStrConv.Narrow)
-        If IsNumeric(J001531.Text) = False Then
+        If Decimal.TryParse(J001531.Text, Nothing) = False Then
             J001531.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1625,7 +1625,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001132.Text = StrConv(J001132.Text, VbStrConv.Narrow)
-        If IsNumeric(J001132.Text) = False Then
+        If Decimal.TryParse(J001132.Text, Nothing) = False Then
             J001132.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1636,7 +1636,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001232.Text = StrConv(J001232.Text, VbStrConv.Narrow)
-        If IsNumeric(J001232.Text) = False Then
+        If Decimal.TryParse(J001232.Text, Nothing) = False Then
             J001232.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1647,7 +1647,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001432.Text = StrConv(J001432.Text, VbStrConv.Narrow)
-        If IsNumeric(J001432.Text) = False Then
+        If Decimal.TryParse(J001432.Text, Nothing) = False Then
             J001432.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1658,7 +1658,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001532.Text = StrConv(J001532.Text, VbStrConv.Narrow)
-        If IsNumeric(J001532.Text) = False Then
+        If Decimal.TryParse(J001532.Text, Nothing) = False Then
             J001532.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1669,7 +1669,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001133.Text = StrConv(J001133.Text, VbStrConv.Narrow)
-        If IsNumeric(J001133.Text) = False Then
+        If Decimal.TryParse(J001133.Text, Nothing) = False Then
             J001133.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1680,7 +1680,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001233.Text = StrConv(J001233.Text, VbStrConv.Narrow)
-        If IsNumeric(J001233.Text) = False Then
+        If Decimal.TryParse(J001233.Text, Nothing) = False Then
             J001233.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1691,7 +1691,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001433.Text = StrConv(J001433.Text, VbStrConv.Narrow)
-        If IsNumeric(J001433.Text) = False Then
+        If Decimal.TryParse(J001433.Text, Nothing) = False Then
             J001433.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1702,7 +1702,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001533.Text = StrConv(J001533.Text, VbStrConv.Narrow)
-        If IsNumeric(J001533.Text) = False Then
+        If Decimal.TryParse(J001533.Text, Nothing) = False Then
             J001533.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1713,7 +1713,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001134.Text = StrConv(J001134.Text, VbStrConv.Narrow)
-        If IsNumeric(J001134.Text) = False Then
+        If Decimal.TryParse(J001134.Text, Nothing) = False Then
             J001134.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1724,7 +1724,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001234.Text = StrConv(J001234.Text, VbStrConv.Narrow)
-        If IsNumeric(J001234.Text) = False Then
+        If Decimal.TryParse(J001234.Text, Nothing) = False Then
             J001234.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1735,7 +1735,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001434.Text = StrConv(J001434.Text, VbStrConv.Narrow)
-        If IsNumeric(J001434.Text) = False Then
+        If Decimal.TryParse(J001434.Text, Nothing) = False Then
             J001434.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1746,7 +1746,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001534.Text = StrConv(J001534.Text, VbStrConv.Narrow)
-        If IsNumeric(J001534.Text) = False Then
+        If Decimal.TryParse(J001534.Text, Nothing) = False Then
             J001534.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1757,7 +1757,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001135.Text = StrConv(J001135.Text, VbStrConv.Narrow)
-        If IsNumeric(J001135.Text) = False Then
+        If Decimal.TryParse(J001135.Text, Nothing) = False Then
             J001135.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1768,7 +1768,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001235.Text = StrConv(J001235.Text, VbStrConv.Narrow)
-        If IsNumeric(J001235.Text) = False Then
+        If Decimal.TryParse(J001235.Text, Nothing) = False Then
             J001235.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1779,7 +1779,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001435.Text = StrConv(J001435.Text, VbStrConv.Narrow)
-        If IsNumeric(J001435.Text) = False Then
+        If Decimal.TryParse(J001435.Text, Nothing) = False Then
             J001435.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1790,7 +1790,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001535.Text = StrConv(J001535.Text, VbStrConv.Narrow)
-        If IsNumeric(J001535.Text) = False Then
+        If Decimal.TryParse(J001535.Text, Nothing) = False Then
             J001535.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1801,7 +1801,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001136.Text = StrConv(J001136.Text, VbStrConv.Narrow)
-        If IsNumeric(J001136.Text) = False Then
+        If Decimal.TryParse(J001136.Text, Nothing) = False Then
             J001136.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1812,7 +1812,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001236.Text = StrConv(J001236.Text, VbStrConv.Narrow)
-        If IsNumeric(J001236.Text) = False Then
+        If Decimal.TryParse(J001236.Text, Nothing) = False Then
             J001236.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1823,7 +1823,7 @@ Partial Public Class J07041F画
         End If
         '全角を半角に変換してチェック
         J001436.Text = StrConv(J001436.Text, VbStrConv.Narrow)
-        If IsNumeric(J001436.Text) = False Then
+        If Decimal.TryParse(J001436.Text, Nothing) = False Then
             J001436.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True
@@ -1836,7 +1836,7 @@ Partial Public Class J07041F画
         J001536.Text = StrConv(J001536.Text, VbStrConv.Narrow)
         ' This is the last field checked, so a failure here takes the focus only when every other
         ' field on the page passed.
-        If IsNumeric(J001536.Text) = False Then
+        If Decimal.TryParse(J001536.Text, Nothing) = False Then
             J001536.Text = 0
             If I1_ercd = False Then
                 I1_ercd = True

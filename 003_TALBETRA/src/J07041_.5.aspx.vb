@@ -21,7 +21,7 @@ Partial Public Class J07041画
         J0011.Text = StrConv(J0011.Text, VbStrConv.Narrow)
         ' A blank field fails this test, so an empty entry counts as an error and is replaced with
         ' 0 rather than left empty.
-        If Not IsNumeric(J0011.Text) Then
+        If Not Decimal.TryParse(J0011.Text, Nothing) Then
             ' The integer 0 is converted to the text "0" on assignment. The reset happens even
             ' when an earlier field has already failed, so after the check every invalid field
             ' shows 0, not only the one that receives focus.
@@ -47,7 +47,7 @@ Partial Public Class J07041画
         ' its own field. Keep them identical when changing the rule, or fields will be validated
         ' and formatted differently.
         J0012.Text = StrConv(J0012.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0012.Text) Then
+        If Not Decimal.TryParse(J0012.Text, Nothing) Then
             J0012.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -58,7 +58,7 @@ Partial Public Class J07041画
         End If
 
         J0015.Text = StrConv(J0015.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0015.Text) Then
+        If Not Decimal.TryParse(J0015.Text, Nothing) Then
             J0015.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -69,7 +69,7 @@ Partial Public Class J07041画
         End If
 
         J0016.Text = StrConv(J0016.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0016.Text) Then
+        If Not Decimal.TryParse(J0016.Text, Nothing) Then
             J0016.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -80,7 +80,7 @@ Partial Public Class J07041画
         End If
 
         J0017.Text = StrConv(J0017.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0017.Text) Then
+        If Not Decimal.TryParse(J0017.Text, Nothing) Then
             J0017.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -91,7 +91,7 @@ Partial Public Class J07041画
         End If
 
         J0031.Text = StrConv(J0031.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0031.Text) Then
+        If Not Decimal.TryParse(J0031.Text, Nothing) Then
             J0031.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -102,7 +102,7 @@ Partial Public Class J07041画
         End If
 
         J0032.Text = StrConv(J0032.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0032.Text) Then
+        If Not Decimal.TryParse(J0032.Text, Nothing) Then
             J0032.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -113,7 +113,7 @@ Partial Public Class J07041画
         End If
 
         J0035.Text = StrConv(J0035.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0035.Text) Then
+        If Not Decimal.TryParse(J0035.Text, Nothing) Then
             J0035.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -124,7 +124,7 @@ Partial Public Class J07041画
         End If
 
         J0036.Text = StrConv(J0036.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0036.Text) Then
+        If Not Decimal.TryParse(J0036.Text, Nothing) Then
             J0036.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -135,7 +135,7 @@ Partial Public Class J07041画
         End If
 
         J0037.Text = StrConv(J0037.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0037.Text) Then
+        If Not Decimal.TryParse(J0037.Text, Nothing) Then
             J0037.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -146,7 +146,7 @@ Partial Public Class J07041画
         End If
 
         J0051.Text = StrConv(J0051.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0051.Text) Then
+        If Not Decimal.TryParse(J0051.Text, Nothing) Then
             J0051.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -157,7 +157,7 @@ Partial Public Class J07041画
         End If
 
         J0052.Text = StrConv(J0052.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0052.Text) Then
+        If Not Decimal.TryParse(J0052.Text, Nothing) Then
             J0052.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -168,7 +168,7 @@ Partial Public Class J07041画
         End If
 
         J0055.Text = StrConv(J0055.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0055.Text) Then
+        If Not Decimal.TryParse(J0055.Text, Nothing) Then
             J0055.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -179,7 +179,7 @@ Partial Public Class J07041画
         End If
 
         J0056.Text = StrConv(J0056.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0056.Text) Then
+        If Not Decimal.TryParse(J0056.Text, Nothing) Then
             J0056.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -190,7 +190,7 @@ Partial Public Class J07041画
         End If
 
         J0057.Text = StrConv(J0057.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0057.Text) Then
+        If Not Decimal.TryParse(J0057.Text, Nothing) Then
             J0057.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -201,7 +201,7 @@ Partial Public Class J07041画
         End If
 
         J0071.Text = StrConv(J0071.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0071.Text) Then
+        If Not Decimal.TryParse(J0071.Text, Nothing) Then
             J0071.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -212,7 +212,7 @@ Partial Public Class J07041画
         End If
 
         J0072.Text = StrConv(J0072.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0072.Text) Then
+        If Not Decimal.TryParse(J0072.Text, Nothing) Then
             J0072.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -223,7 +223,7 @@ Partial Public Class J07041画
         End If
 
         J0075.Text = StrConv(J0075.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0075.Text) Then
+        If Not Decimal.TryParse(J0075.Text, Nothing) Then
             J0075.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -234,7 +234,7 @@ Partial Public Class J07041画
         End If
 
         J0076.Text = StrConv(J0076.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0076.Text) Then
+        If Not Decimal.TryParse(J0076.Text, Nothing) Then
             J0076.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -245,7 +245,7 @@ Partial Public Class J07041画
         End If
 
         J0091.Text = StrConv(J0091.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0091.Text) Then
+        If Not Decimal.TryParse(J0091.Text, Nothing) Then
             J0091.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -256,7 +256,7 @@ Partial Public Class J07041画
         End If
 
         J0092.Text = StrConv(J0092.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0092.Text) Then
+        If Not Decimal.TryParse(J0092.Text, Nothing) Then
             J0092.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -267,7 +267,7 @@ Partial Public Class J07041画
         End If
 
         J0095.Text = StrConv(J0095.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0095.Text) Then
+        If Not Decimal.TryParse(J0095.Text, Nothing) Then
             J0095.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -278,7 +278,7 @@ Partial Public Class J07041画
         End If
 
         J0096.Text = StrConv(J0096.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0096.Text) Then
+        If Not Decimal.TryParse(J0096.Text, Nothing) Then
             J0096.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -289,7 +289,7 @@ Partial Public Class J07041画
         End If
 
         J0111.Text = StrConv(J0111.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0111.Text) Then
+        If Not Decimal.TryParse(J0111.Text, Nothing) Then
             J0111.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -300,7 +300,7 @@ Partial Public Class J07041画
         End If
 
         J0112.Text = StrConv(J0112.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0112.Text) Then
+        If Not Decimal.TryParse(J0112.Text, Nothing) Then
             J0112.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -311,7 +311,7 @@ Partial Public Class J07041画
         End If
 
         J0115.Text = StrConv(J0115.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0115.Text) Then
+        If Not Decimal.TryParse(J0115.Text, Nothing) Then
             J0115.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -322,7 +322,7 @@ Partial Public Class J07041画
         End If
 
         J0116.Text = StrConv(J0116.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0116.Text) Then
+        If Not Decimal.TryParse(J0116.Text, Nothing) Then
             J0116.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -333,7 +333,7 @@ Partial Public Class J07041画
         End If
 
         J0131.Text = StrConv(J0131.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0131.Text) Then
+        If Not Decimal.TryParse(J0131.Text, Nothing) Then
             J0131.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -344,7 +344,7 @@ Partial Public Class J07041画
         End If
 
         J0132.Text = StrConv(J0132.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0132.Text) Then
+        If Not Decimal.TryParse(J0132.Text, Nothing) Then
             J0132.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -355,7 +355,7 @@ Partial Public Class J07041画
         End If
 
         J0135.Text = StrConv(J0135.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0135.Text) Then
+        If Not Decimal.TryParse(J0135.Text, Nothing) Then
             J0135.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -366,7 +366,7 @@ Partial Public Class J07041画
         End If
 
         J0136.Text = StrConv(J0136.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0136.Text) Then
+        If Not Decimal.TryParse(J0136.Text, Nothing) Then
             J0136.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -377,7 +377,7 @@ Partial Public Class J07041画
         End If
 
         J0137.Text = StrConv(J0137.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0137.Text) Then
+        If Not Decimal.TryParse(J0137.Text, Nothing) Then
             J0137.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -388,7 +388,7 @@ Partial Public Class J07041画
         End If
 
         J0141.Text = StrConv(J0141.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0141.Text) Then
+        If Not Decimal.TryParse(J0141.Text, Nothing) Then
             J0141.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -399,7 +399,7 @@ Partial Public Class J07041画
         End If
 
         J0142.Text = StrConv(J0142.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0142.Text) Then
+        If Not Decimal.TryParse(J0142.Text, Nothing) Then
             J0142.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -410,7 +410,7 @@ Partial Public Class J07041画
         End If
 
         J0145.Text = StrConv(J0145.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0145.Text) Then
+        If Not Decimal.TryParse(J0145.Text, Nothing) Then
             J0145.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -421,7 +421,7 @@ Partial Public Class J07041画
         End If
 
         J0146.Text = StrConv(J0146.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0146.Text) Then
+        If Not Decimal.TryParse(J0146.Text, Nothing) Then
             J0146.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -432,7 +432,7 @@ Partial Public Class J07041画
         End If
 
         J0147.Text = StrConv(J0147.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0147.Text) Then
+        If Not Decimal.TryParse(J0147.Text, Nothing) Then
             J0147.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -443,7 +443,7 @@ Partial Public Class J07041画
         End If
 
         J0161.Text = StrConv(J0161.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0161.Text) Then
+        If Not Decimal.TryParse(J0161.Text, Nothing) Then
             J0161.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -454,7 +454,7 @@ Partial Public Class J07041画
         End If
 
         J0162.Text = StrConv(J0162.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0162.Text) Then
+        If Not Decimal.TryParse(J0162.Text, Nothing) Then
             J0162.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -465,7 +465,7 @@ Partial Public Class J07041画
         End If
 
         J0165.Text = StrConv(J0165.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0165.Text) Then
+        If Not Decimal.TryParse(J0165.Text, Nothing) Then
             J0165.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -476,7 +476,7 @@ Partial Public Class J07041画
         End If
 
         J0166.Text = StrConv(J0166.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0166.Text) Then
+        If Not Decimal.TryParse(J0166.Text, Nothing) Then
             J0166.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -487,7 +487,7 @@ Partial Public Class J07041画
         End If
 
         J0167.Text = StrConv(J0167.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0167.Text) Then
+        If Not Decimal.TryParse(J0167.Text, Nothing) Then
             J0167.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -498,7 +498,7 @@ Partial Public Class J07041画
         End If
 
         J0171.Text = StrConv(J0171.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0171.Text) Then
+        If Not Decimal.TryParse(J0171.Text, Nothing) Then
             J0171.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -509,7 +509,7 @@ Partial Public Class J07041画
         End If
 
         J0172.Text = StrConv(J0172.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0172.Text) Then
+        If Not Decimal.TryParse(J0172.Text, Nothing) Then
             J0172.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -520,7 +520,7 @@ Partial Public Class J07041画
         End If
 
         J0175.Text = StrConv(J0175.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0175.Text) Then
+        If Not Decimal.TryParse(J0175.Text, Nothing) Then
             J0175.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -531,7 +531,7 @@ Partial Public Class J07041画
         End If
 
         J0176.Text = StrConv(J0176.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0176.Text) Then
+        If Not Decimal.TryParse(J0176.Text, Nothing) Then
             J0176.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -542,7 +542,7 @@ Partial Public Class J07041画
         End If
 
         J0177.Text = StrConv(J0177.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0177.Text) Then
+        If Not Decimal.TryParse(J0177.Text, Nothing) Then
             J0177.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True

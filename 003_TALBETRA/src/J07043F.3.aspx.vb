@@ -32,14 +32,14 @@ Partial Public Class J07043F画
         '----------------------------------------------
         '年計-支給額
         J001101.Text = StrConv(J001101.Text, VbStrConv.Narrow, 0)
-        ' IsNumeric accepts the comma-grouped text that this routine writes back. Running the
+        ' Decimal.TryParse accepts the comma-grouped text that this routine writes back. Running the
         ' check again on a later postback therefore leaves an already formatted "1,234,567" as it
         ' is instead of flagging it. The StrConv narrowing just above must stay ahead of this test
         ' and the parse below. With it, both see half-width digits, commas and minus signs, and
         ' the text stored back is half-width. Example: "１，０００" narrows to "1,000", passes, and is
         ' stored as "1,000".
-        If Not IsNumeric(J001101.Text) Then
-            ' Blank input fails IsNumeric too. An empty field is treated as an error, reset and
+        If Not Decimal.TryParse(J001101.Text, Nothing) Then
+            ' Blank input fails Decimal.TryParse too. An empty field is treated as an error, reset and
             ' can take focus, the same as text with letters in it. What the user typed is
             ' overwritten, so the field then shows 0 rather than the rejected entry. The integer
             ' assigned here becomes the text "0", the same string the format below produces for a
@@ -63,7 +63,7 @@ Partial Public Class J07043F画
         J001201.Text = StrConv(J001201.Text, VbStrConv.Narrow, 0)
         ' Each yearly field is validated alone. A statutory deduction larger than the pay amount,
         ' or a negative value, still passes as long as the text is numeric.
-        If Not IsNumeric(J001201.Text) Then
+        If Not Decimal.TryParse(J001201.Text, Nothing) Then
             J001201.Text = 0
             If errflg = False Then errflg = True : errObj = J001201
         Else
@@ -71,7 +71,7 @@ Partial Public Class J07043F画
         End If
         '年計-控除計
         J001401.Text = StrConv(J001401.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001401.Text) Then
+        If Not Decimal.TryParse(J001401.Text, Nothing) Then
             J001401.Text = 0
             If errflg = False Then errflg = True : errObj = J001401
         Else
@@ -82,7 +82,7 @@ Partial Public Class J07043F画
         ' The amount after deduction is not computed from pay minus deductions. Whatever the user
         ' entered is only narrowed, checked and regrouped, so a mismatch with the other yearly
         ' fields is kept as typed.
-        If Not IsNumeric(J001501.Text) Then
+        If Not Decimal.TryParse(J001501.Text, Nothing) Then
             J001501.Text = 0
             If errflg = False Then errflg = True : errObj = J001501
         Else
@@ -92,7 +92,7 @@ Partial Public Class J07043F画
         J001601.Text = StrConv(J001601.Text, VbStrConv.Narrow, 0)
         ' This is the last yearly field. If every yearly field is valid, focus can only go to the
         ' first failing monthly field, starting with row one's pay amount.
-        If Not IsNumeric(J001601.Text) Then
+        If Not Decimal.TryParse(J001601.Text, Nothing) Then
             J001601.Text = 0
             If errflg = False Then errflg = True : errObj = J001601
         Else
@@ -108,7 +108,7 @@ Partial Public Class J07043F画
         ' the yearly totals. Row one ends in 02, and row thirty-five ends in 36, for example
         ' J001136. Rows one to seventeen each check five fields, ending with the J0016 taxable
         ' allowance.
-        If Not IsNumeric(J001102.Text) Then
+        If Not Decimal.TryParse(J001102.Text, Nothing) Then
             J001102.Text = 0
             If errflg = False Then errflg = True : errObj = J001102
         Else
@@ -116,7 +116,7 @@ Partial Public Class J07043F画
         End If
         '1月-法定控除額
         J001202.Text = StrConv(J001202.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001202.Text) Then
+        If Not Decimal.TryParse(J001202.Text, Nothing) Then
             J001202.Text = 0
             If errflg = False Then errflg = True : errObj = J001202
         Else
@@ -124,7 +124,7 @@ Partial Public Class J07043F画
         End If
         '1月-控除計
         J001402.Text = StrConv(J001402.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001402.Text) Then
+        If Not Decimal.TryParse(J001402.Text, Nothing) Then
             J001402.Text = 0
             If errflg = False Then errflg = True : errObj = J001402
         Else
@@ -132,7 +132,7 @@ Partial Public Class J07043F画
         End If
         '1月-控除後の額
         J001502.Text = StrConv(J001502.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001502.Text) Then
+        If Not Decimal.TryParse(J001502.Text, Nothing) Then
             J001502.Text = 0
             If errflg = False Then errflg = True : errObj = J001502
         Else
@@ -140,7 +140,7 @@ Partial Public Class J07043F画
         End If
         '1月-課税対象手当
         J001602.Text = StrConv(J001602.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001602.Text) Then
+        If Not Decimal.TryParse(J001602.Text, Nothing) Then
             J001602.Text = 0
             If errflg = False Then errflg = True : errObj = J001602
         Else
@@ -154,7 +154,7 @@ Partial Public Class J07043F画
         J001103.Text = StrConv(J001103.Text, VbStrConv.Narrow, 0)
         ' Row two follows the same five-field pattern with suffix 03. A failure here takes focus
         ' only if no yearly field and no row-one field failed first.
-        If Not IsNumeric(J001103.Text) Then
+        If Not Decimal.TryParse(J001103.Text, Nothing) Then
             J001103.Text = 0
             If errflg = False Then errflg = True : errObj = J001103
         Else
@@ -162,7 +162,7 @@ Partial Public Class J07043F画
         End If
         '2月-法定控除額
         J001203.Text = StrConv(J001203.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001203.Text) Then
+        If Not Decimal.TryParse(J001203.Text, Nothing) Then
             J001203.Text = 0
             If errflg = False Then errflg = True : errObj = J001203
         Else
@@ -170,7 +170,7 @@ Partial Public Class J07043F画
         End If
         '2月-控除計
         J001403.Text = StrConv(J001403.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001403.Text) Then
+        If Not Decimal.TryParse(J001403.Text, Nothing) Then
             J001403.Text = 0
             If errflg = False Then errflg = True : errObj = J001403
         Else
@@ -178,7 +178,7 @@ Partial Public Class J07043F画
         End If
         '2月-控除後の額
         J001503.Text = StrConv(J001503.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001503.Text) Then
+        If Not Decimal.TryParse(J001503.Text, Nothing) Then
             J001503.Text = 0
             If errflg = False Then errflg = True : errObj = J001503
         Else
@@ -186,7 +186,7 @@ Partial Public Class J07043F画
         End If
         '2月-課税対象手当
         J001603.Text = StrConv(J001603.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001603.Text) Then
+        If Not Decimal.TryParse(J001603.Text, Nothing) Then
             J001603.Text = 0
             If errflg = False Then errflg = True : errObj = J001603
         Else
@@ -198,7 +198,7 @@ Partial Public Class J07043F画
         '----------------------------------------------
         '3月-支給額
         J001104.Text = StrConv(J001104.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001104.Text) Then
+        If Not Decimal.TryParse(J001104.Text, Nothing) Then
             J001104.Text = 0
             If errflg = False Then errflg = True : errObj = J001104
         Else
@@ -206,7 +206,7 @@ Partial Public Class J07043F画
         End If
         '3月-法定控除額
         J001204.Text = StrConv(J001204.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001204.Text) Then
+        If Not Decimal.TryParse(J001204.Text, Nothing) Then
             J001204.Text = 0
             If errflg = False Then errflg = True : errObj = J001204
         Else
@@ -214,7 +214,7 @@ Partial Public Class J07043F画
         End If
         '3月-控除計
         J001404.Text = StrConv(J001404.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001404.Text) Then
+        If Not Decimal.TryParse(J001404.Text, Nothing) Then
             J001404.Text = 0
             If errflg = False Then errflg = True : errObj = J001404
         Else
@@ -222,7 +222,7 @@ Partial Public Class J07043F画
         End If
         '3月-控除後の額
         J001504.Text = StrConv(J001504.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001504.Text) Then
+        If Not Decimal.TryParse(J001504.Text, Nothing) Then
             J001504.Text = 0
             If errflg = False Then errflg = True : errObj = J001504
         Else
@@ -230,7 +230,7 @@ Partial Public Class J07043F画
         End If
         '3月-課税対象手当
         J001604.Text = StrConv(J001604.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001604.Text) Then
+        If Not Decimal.TryParse(J001604.Text, Nothing) Then
             J001604.Text = 0
             If errflg = False Then errflg = True : errObj = J001604
         Else
@@ -242,7 +242,7 @@ Partial Public Class J07043F画
         '----------------------------------------------
         '4月-支給額
         J001105.Text = StrConv(J001105.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001105.Text) Then
+        If Not Decimal.TryParse(J001105.Text, Nothing) Then
             J001105.Text = 0
             If errflg = False Then errflg = True : errObj = J001105
         Else
@@ -250,7 +250,7 @@ Partial Public Class J07043F画
         End If
         '4月-法定控除額
         J001205.Text = StrConv(J001205.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001205.Text) Then
+        If Not Decimal.TryParse(J001205.Text, Nothing) Then
             J001205.Text = 0
             If errflg = False Then errflg = True : errObj = J001205
         Else
@@ -258,7 +258,7 @@ Partial Public Class J07043F画
         End If
         '4月-控除計
         J001405.Text = StrConv(J001405.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001405.Text) Then
+        If Not Decimal.TryParse(J001405.Text, Nothing) Then
             J001405.Text = 0
             If errflg = False Then errflg = True : errObj = J001405
         Else
@@ -266,7 +266,7 @@ Partial Public Class J07043F画
         End If
         '4月-控除後の額
         J001505.Text = StrConv(J001505.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001505.Text) Then
+        If Not Decimal.TryParse(J001505.Text, Nothing) Then
             J001505.Text = 0
             If errflg = False Then errflg = True : errObj = J001505
         Else
@@ -274,7 +274,7 @@ Partial Public Class J07043F画
         End If
         '4月-課税対象手当
         J001605.Text = StrConv(J001605.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001605.Text) Then
+        If Not Decimal.TryParse(J001605.Text, Nothing) Then
             J001605.Text = 0
             If errflg = False Then errflg = True : errObj = J001605
         Else
@@ -286,7 +286,7 @@ Partial Public Class J07043F画
         '----------------------------------------------
         '5月-支給額
         J001106.Text = StrConv(J001106.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001106.Text) Then
+        If Not Decimal.TryParse(J001106.Text, Nothing) Then
             J001106.Text = 0
             If errflg = False Then errflg = True : errObj = J001106
         Else
@@ -294,7 +294,7 @@ Partial Public Class J07043F画
         End If
         '5月-法定控除額
         J001206.Text = StrConv(J001206.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001206.Text) Then
+        If Not Decimal.TryParse(J001206.Text, Nothing) Then
             J001206.Text = 0
             If errflg = False Then errflg = True : errObj = J001206
         Else
@@ -302,7 +302,7 @@ Partial Public Class J07043F画
         End If
         '5月-控除計
         J001406.Text = StrConv(J001406.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001406.Text) Then
+        If Not Decimal.TryParse(J001406.Text, Nothing) Then
             J001406.Text = 0
             If errflg = False Then errflg = True : errObj = J001406
         Else
@@ -310,7 +310,7 @@ Partial Public Class J07043F画
         End If
         '5月-控除後の額
         J001506.Text = StrConv(J001506.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001506.Text) Then
+        If Not Decimal.TryParse(J001506.Text, Nothing) Then
             J001506.Text = 0
             If errflg = False Then errflg = True : errObj = J001506
         Else
@@ -318,7 +318,7 @@ Partial Public Class J07043F画
         End If
         '5月-課税対象手当
         J001606.Text = StrConv(J001606.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001606.Text) Then
+        If Not Decimal.TryParse(J001606.Text, Nothing) Then
             J001606.Text = 0
             If errflg = False Then errflg = True : errObj = J001606
         Else
@@ -330,7 +330,7 @@ Partial Public Class J07043F画
         '----------------------------------------------
         '6月-支給額
         J001107.Text = StrConv(J001107.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001107.Text) Then
+        If Not Decimal.TryParse(J001107.Text, Nothing) Then
             J001107.Text = 0
             If errflg = False Then errflg = True : errObj = J001107
         Else
@@ -338,7 +338,7 @@ Partial Public Class J07043F画
         End If
         '6月-法定控除額
         J001207.Text = StrConv(J001207.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001207.Text) Then
+        If Not Decimal.TryParse(J001207.Text, Nothing) Then
             J001207.Text = 0
             If errflg = False Then errflg = True : errObj = J001207
         Else
@@ -346,7 +346,7 @@ Partial Public Class J07043F画
         End If
         '6月-控除計
         J001407.Text = StrConv(J001407.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001407.Text) Then
+        If Not Decimal.TryParse(J001407.Text, Nothing) Then
             J001407.Text = 0
             If errflg = False Then errflg = True : errObj = J001407
         Else
@@ -354,7 +354,7 @@ Partial Public Class J07043F画
         End If
         '6月-控除後の額
         J001507.Text = StrConv(J001507.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001507.Text) Then
+        If Not Decimal.TryParse(J001507.Text, Nothing) Then
             J001507.Text = 0
             If errflg = False Then errflg = True : errObj = J001507
         Else
@@ -362,7 +362,7 @@ Partial Public Class J07043F画
         End If
         '6月-課税対象手当
         J001607.Text = StrConv(J001607.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001607.Text) Then
+        If Not Decimal.TryParse(J001607.Text, Nothing) Then
             J001607.Text = 0
             If errflg = False Then errflg = True : errObj = J001607
         Else
@@ -374,7 +374,7 @@ Partial Public Class J07043F画
         '----------------------------------------------
         '7月-支給額
         J001108.Text = StrConv(J001108.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001108.Text) Then
+        If Not Decimal.TryParse(J001108.Text, Nothing) Then
             J001108.Text = 0
             If errflg = False Then errflg = True : errObj = J001108
         Else
@@ -382,7 +382,7 @@ Partial Public Class J07043F画
         End If
         '7月-法定控除額
         J001208.Text = StrConv(J001208.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001208.Text) Then
+        If Not Decimal.TryParse(J001208.Text, Nothing) Then
             J001208.Text = 0
             If errflg = False Then errflg = True : errObj = J001208
         Else
@@ -390,7 +390,7 @@ Partial Public Class J07043F画
         End If
         '7月-控除計
         J001408.Text = StrConv(J001408.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001408.Text) Then
+        If Not Decimal.TryParse(J001408.Text, Nothing) Then
             J001408.Text = 0
             If errflg = False Then errflg = True : errObj = J001408
         Else
@@ -398,7 +398,7 @@ Partial Public Class J07043F画
         End If
         '7月-控除後の額
         J001508.Text = StrConv(J001508.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001508.Text) Then
+        If Not Decimal.TryParse(J001508.Text, Nothing) Then
             J001508.Text = 0
             If errflg = False Then errflg = True : errObj = J001508
         Else
@@ -406,7 +406,7 @@ Partial Public Class J07043F画
         End If
         '7月-課税対象手当
         J001608.Text = StrConv(J001608.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001608.Text) Then
+        If Not Decimal.TryParse(J001608.Text, Nothing) Then
             J001608.Text = 0
             If errflg = False Then errflg = True : errObj = J001608
         Else
@@ -418,7 +418,7 @@ Partial Public Class J07043F画
         '----------------------------------------------
         '8月-支給額
         J001109.Text = StrConv(J001109.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001109.Text) Then
+        If Not Decimal.TryParse(J001109.Text, Nothing) Then
             J001109.Text = 0
             If errflg = False Then errflg = True : errObj = J001109
         Else
@@ -426,7 +426,7 @@ Partial Public Class J07043F画
         End If
         '8月-法定控除額
         J001209.Text = StrConv(J001209.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001209.Text) Then
+        If Not Decimal.TryParse(J001209.Text, Nothing) Then
             J001209.Text = 0
             If errflg = False Then errflg = True : errObj = J001209
         Else
@@ -434,7 +434,7 @@ Partial Public Class J07043F画
         End If
         '8月-控除計
         J001409.Text = StrConv(J001409.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001409.Text) Then
+        If Not Decimal.TryParse(J001409.Text, Nothing) Then
             J001409.Text = 0
             If errflg = False Then errflg = True : errObj = J001409
         Else
@@ -442,7 +442,7 @@ Partial Public Class J07043F画
         End If
         '8月-控除後の額
         J001509.Text = StrConv(J001509.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001509.Text) Then
+        If Not Decimal.TryParse(J001509.Text, Nothing) Then
             J001509.Text = 0
             If errflg = False Then errflg = True : errObj = J001509
         Else
@@ -450,7 +450,7 @@ Partial Public Class J07043F画
         End If
         '8月-課税対象手当
         J001609.Text = StrConv(J001609.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001609.Text) Then
+        If Not Decimal.TryParse(J001609.Text, Nothing) Then
             J001609.Text = 0
             If errflg = False Then errflg = True : errObj = J001609
         Else
@@ -462,7 +462,7 @@ Partial Public Class J07043F画
         '----------------------------------------------
         '9月-支給額
         J001110.Text = StrConv(J001110.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001110.Text) Then
+        If Not Decimal.TryParse(J001110.Text, Nothing) Then
             J001110.Text = 0
             If errflg = False Then errflg = True : errObj = J001110
         Else
@@ -470,7 +470,7 @@ Partial Public Class J07043F画
         End If
         '9月-法定控除額
         J001210.Text = StrConv(J001210.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001210.Text) Then
+        If Not Decimal.TryParse(J001210.Text, Nothing) Then
             J001210.Text = 0
             If errflg = False Then errflg = True : errObj = J001210
         Else
@@ -478,7 +478,7 @@ Partial Public Class J07043F画
         End If
         '9月-控除計
         J001410.Text = StrConv(J001410.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001410.Text) Then
+        If Not Decimal.TryParse(J001410.Text, Nothing) Then
             J001410.Text = 0
             If errflg = False Then errflg = True : errObj = J001410
         Else
@@ -486,7 +486,7 @@ Partial Public Class J07043F画
         End If
         '9月-控除後の額
         J001510.Text = StrConv(J001510.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001510.Text) Then
+        If Not Decimal.TryParse(J001510.Text, Nothing) Then
             J001510.Text = 0
             If errflg = False Then errflg = True : errObj = J001510
         Else
@@ -494,7 +494,7 @@ Partial Public Class J07043F画
         End If
         '9月-課税対象手当
         J001610.Text = StrConv(J001610.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001610.Text) Then
+        If Not Decimal.TryParse(J001610.Text, Nothing) Then
             J001610.Text = 0
             If errflg = False Then errflg = True : errObj = J001610
         Else
@@ -506,7 +506,7 @@ Partial Public Class J07043F画
         '----------------------------------------------
         '10月-支給額
         J001111.Text = StrConv(J001111.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001111.Text) Then
+        If Not Decimal.TryParse(J001111.Text, Nothing) Then
             J001111.Text = 0
             If errflg = False Then errflg = True : errObj = J001111
         Else
@@ -514,7 +514,7 @@ Partial Public Class J07043F画
         End If
         '10月-法定控除額
         J001211.Text = StrConv(J001211.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001211.Text) Then
+        If Not Decimal.TryParse(J001211.Text, Nothing) Then
             J001211.Text = 0
             If errflg = False Then errflg = True : errObj = J001211
         Else
@@ -522,7 +522,7 @@ Partial Public Class J07043F画
         End If
         '10月-控除計
         J001411.Text = StrConv(J001411.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001411.Text) Then
+        If Not Decimal.TryParse(J001411.Text, Nothing) Then
             J001411.Text = 0
             If errflg = False Then errflg = True : errObj = J001411
         Else
@@ -530,7 +530,7 @@ Partial Public Class J07043F画
         End If
         '10月-控除後の額
         J001511.Text = StrConv(J001511.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001511.Text) Then
+        If Not Decimal.TryParse(J001511.Text, Nothing) Then
             J001511.Text = 0
             If errflg = False Then errflg = True : errObj = J001511
         Else
@@ -538,7 +538,7 @@ Partial Public Class J07043F画
         End If
         '10月-課税対象手当
         J001611.Text = StrConv(J001611.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001611.Text) Then
+        If Not Decimal.TryParse(J001611.Text, Nothing) Then
             J001611.Text = 0
             If errflg = False Then errflg = True : errObj = J001611
         Else
@@ -550,7 +550,7 @@ Partial Public Class J07043F画
         '----------------------------------------------
         '11月-支給額
         J001112.Text = StrConv(J001112.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001112.Text) Then
+        If Not Decimal.TryParse(J001112.Text, Nothing) Then
             J001112.Text = 0
             If errflg = False Then errflg = True : errObj = J001112
         Else
@@ -558,7 +558,7 @@ Partial Public Class J07043F画
         End If
         '11月-法定控除額
         J001212.Text = StrConv(J001212.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001212.Text) Then
+        If Not Decimal.TryParse(J001212.Text, Nothing) Then
             J001212.Text = 0
             If errflg = False Then errflg = True : errObj = J001212
         Else
@@ -566,7 +566,7 @@ Partial Public Class J07043F画
         End If
         '11月-控除計
         J001412.Text = StrConv(J001412.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001412.Text) Then
+        If Not Decimal.TryParse(J001412.Text, Nothing) Then
             J001412.Text = 0
             If errflg = False Then errflg = True : errObj = J001412
         Else
@@ -574,7 +574,7 @@ Partial Public Class J07043F画
         End If
         '11月-控除後の額
         J001512.Text = StrConv(J001512.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001512.Text) Then
+        If Not Decimal.TryParse(J001512.Text, Nothing) Then
             J001512.Text = 0
             If errflg = False Then errflg = True : errObj = J001512
         Else
@@ -582,7 +582,7 @@ Partial Public Class J07043F画
         End If
         '11月-課税対象手当
         J001612.Text = StrConv(J001612.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001612.Text) Then
+        If Not Decimal.TryParse(J001612.Text, Nothing) Then
             J001612.Text = 0
             If errflg = False Then errflg = True : errObj = J001612
         Else
@@ -594,7 +594,7 @@ Partial Public Class J07043F画
         '----------------------------------------------
         '12月-支給額
         J001113.Text = StrConv(J001113.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001113.Text) Then
+        If Not Decimal.TryParse(J001113.Text, Nothing) Then
             J001113.Text = 0
             If errflg = False Then errflg = True : errObj = J001113
         Else
@@ -602,7 +602,7 @@ Partial Public Class J07043F画
         End If
         '12月-法定控除額
         J001213.Text = StrConv(J001213.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001213.Text) Then
+        If Not Decimal.TryParse(J001213.Text, Nothing) Then
             J001213.Text = 0
             If errflg = False Then errflg = True : errObj = J001213
         Else
@@ -610,7 +610,7 @@ Partial Public Class J07043F画
         End If
         '12月-控除計
         J001413.Text = StrConv(J001413.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001413.Text) Then
+        If Not Decimal.TryParse(J001413.Text, Nothing) Then
             J001413.Text = 0
             If errflg = False Then errflg = True : errObj = J001413
         Else
@@ -618,7 +618,7 @@ Partial Public Class J07043F画
         End If
         '12月-控除後の額
         J001513.Text = StrConv(J001513.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001513.Text) Then
+        If Not Decimal.TryParse(J001513.Text, Nothing) Then
             J001513.Text = 0
             If errflg = False Then errflg = True : errObj = J001513
         Else
@@ -626,7 +626,7 @@ Partial Public Class J07043F画
         End If
         '12月-課税対象手当
         J001613.Text = StrConv(J001613.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001613.Text) Then
+        If Not Decimal.TryParse(J001613.Text, Nothing) Then
             J001613.Text = 0
             If errflg = False Then errflg = True : errObj = J001613
         Else
@@ -640,7 +640,7 @@ Partial Public Class J07043F画
         J001114.Text = StrConv(J001114.Text, VbStrConv.Narrow, 0)
         ' The month labels restart at January here, so a month label alone does not identify a
         ' field. The row number and the control suffix, here 14, are what tell the rows apart.
-        If Not IsNumeric(J001114.Text) Then
+        If Not Decimal.TryParse(J001114.Text, Nothing) Then
             J001114.Text = 0
             If errflg = False Then errflg = True : errObj = J001114
         Else
@@ -648,7 +648,7 @@ Partial Public Class J07043F画
         End If
         '01月-法定控除額
         J001214.Text = StrConv(J001214.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001214.Text) Then
+        If Not Decimal.TryParse(J001214.Text, Nothing) Then
             J001214.Text = 0
             If errflg = False Then errflg = True : errObj = J001214
         Else
@@ -656,7 +656,7 @@ Partial Public Class J07043F画
         End If
         '01月-控除計
         J001414.Text = StrConv(J001414.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001414.Text) Then
+        If Not Decimal.TryParse(J001414.Text, Nothing) Then
             J001414.Text = 0
             If errflg = False Then errflg = True : errObj = J001414
         Else
@@ -664,7 +664,7 @@ Partial Public Class J07043F画
         End If
         '01月-控除後の額
         J001514.Text = StrConv(J001514.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001514.Text) Then
+        If Not Decimal.TryParse(J001514.Text, Nothing) Then
             J001514.Text = 0
             If errflg = False Then errflg = True : errObj = J001514
         Else
@@ -672,7 +672,7 @@ Partial Public Class J07043F画
         End If
         '01月-課税対象手当
         J001614.Text = StrConv(J001614.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001614.Text) Then
+        If Not Decimal.TryParse(J001614.Text, Nothing) Then
             J001614.Text = 0
             If errflg = False Then errflg = True : errObj = J001614
         Else
@@ -684,7 +684,7 @@ Partial Public Class J07043F画
         '----------------------------------------------
         '02月-支給額
         J001115.Text = StrConv(J001115.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001115.Text) Then
+        If Not Decimal.TryParse(J001115.Text, Nothing) Then
             J001115.Text = 0
             If errflg = False Then errflg = True : errObj = J001115
         Else
@@ -692,7 +692,7 @@ Partial Public Class J07043F画
         End If
         '02月-法定控除額
         J001215.Text = StrConv(J001215.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001215.Text) Then
+        If Not Decimal.TryParse(J001215.Text, Nothing) Then
             J001215.Text = 0
             If errflg = False Then errflg = True : errObj = J001215
         Else
@@ -700,7 +700,7 @@ Partial Public Class J07043F画
         End If
         '02月-控除計
         J001415.Text = StrConv(J001415.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001415.Text) Then
+        If Not Decimal.TryParse(J001415.Text, Nothing) Then
             J001415.Text = 0
             If errflg = False Then errflg = True : errObj = J001415
         Else
@@ -708,7 +708,7 @@ Partial Public Class J07043F画
         End If
         '02月-控除後の額
         J001515.Text = StrConv(J001515.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001515.Text) Then
+        If Not Decimal.TryParse(J001515.Text, Nothing) Then
             J001515.Text = 0
             If errflg = False Then errflg = True : errObj = J001515
         Else
@@ -716,7 +716,7 @@ Partial Public Class J07043F画
         End If
         '02月-課税対象手当
         J001615.Text = StrConv(J001615.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001615.Text) Then
+        If Not Decimal.TryParse(J001615.Text, Nothing) Then
             J001615.Text = 0
             If errflg = False Then errflg = True : errObj = J001615
         Else
@@ -728,7 +728,7 @@ Partial Public Class J07043F画
         '----------------------------------------------
         '03月-支給額
         J001116.Text = StrConv(J001116.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001116.Text) Then
+        If Not Decimal.TryParse(J001116.Text, Nothing) Then
             J001116.Text = 0
             If errflg = False Then errflg = True : errObj = J001116
         Else
@@ -736,7 +736,7 @@ Partial Public Class J07043F画
         End If
         '03月-法定控除額
         J001216.Text = StrConv(J001216.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001216.Text) Then
+        If Not Decimal.TryParse(J001216.Text, Nothing) Then
             J001216.Text = 0
             If errflg = False Then errflg = True : errObj = J001216
         Else
@@ -744,7 +744,7 @@ Partial Public Class J07043F画
         End If
         '03月-控除計
         J001416.Text = StrConv(J001416.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001416.Text) Then
+        If Not Decimal.TryParse(J001416.Text, Nothing) Then
             J001416.Text = 0
             If errflg = False Then errflg = True : errObj = J001416
         Else
@@ -752,7 +752,7 @@ Partial Public Class J07043F画
         End If
         '03月-控除後の額
         J001516.Text = StrConv(J001516.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001516.Text) Then
+        If Not Decimal.TryParse(J001516.Text, Nothing) Then
             J001516.Text = 0
             If errflg = False Then errflg = True : errObj = J001516
         Else
@@ -760,7 +760,7 @@ Partial Public Class J07043F画
         End If
         '03月-課税対象手当
         J001616.Text = StrConv(J001616.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001616.Text) Then
+        If Not Decimal.TryParse(J001616.Text, Nothing) Then
             J001616.Text = 0
             If errflg = False Then errflg = True : errObj = J001616
         Else
@@ -772,7 +772,7 @@ Partial Public Class J07043F画
         '----------------------------------------------
         '04月-支給額
         J001117.Text = StrConv(J001117.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001117.Text) Then
+        If Not Decimal.TryParse(J001117.Text, Nothing) Then
             J001117.Text = 0
             If errflg = False Then errflg = True : errObj = J001117
         Else
@@ -780,7 +780,7 @@ Partial Public Class J07043F画
         End If
         '04月-法定控除額
         J001217.Text = StrConv(J001217.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001217.Text) Then
+        If Not Decimal.TryParse(J001217.Text, Nothing) Then
             J001217.Text = 0
             If errflg = False Then errflg = True : errObj = J001217
         Else
@@ -788,7 +788,7 @@ Partial Public Class J07043F画
         End If
         '04月-控除計
         J001417.Text = StrConv(J001417.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001417.Text) Then
+        If Not Decimal.TryParse(J001417.Text, Nothing) Then
             J001417.Text = 0
             If errflg = False Then errflg = True : errObj = J001417
         Else
@@ -796,7 +796,7 @@ Partial Public Class J07043F画
         End If
         '04月-控除後の額
         J001517.Text = StrConv(J001517.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001517.Text) Then
+        If Not Decimal.TryParse(J001517.Text, Nothing) Then
             J001517.Text = 0
             If errflg = False Then errflg = True : errObj = J001517
         Else
@@ -804,7 +804,7 @@ Partial Public Class J07043F画
         End If
         '04月-課税対象手当
         J001617.Text = StrConv(J001617.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001617.Text) Then
+        If Not Decimal.TryParse(J001617.Text, Nothing) Then
             J001617.Text = 0
             If errflg = False Then errflg = True : errObj = J001617
         Else
@@ -818,7 +818,7 @@ Partial Public Class J07043F画
         J001118.Text = StrConv(J001118.Text, VbStrConv.Narrow, 0)
         ' Row seventeen, suffix 18, is the last row that includes a taxable allowance field,
         ' J001618.
-        If Not IsNumeric(J001118.Text) Then
+        If Not Decimal.TryParse(J001118.Text, Nothing) Then
             J001118.Text = 0
             If errflg = False Then errflg = True : errObj = J001118
         Else
@@ -826,7 +826,7 @@ Partial Public Class J07043F画
         End If
         '05月-法定控除額
         J001218.Text = StrConv(J001218.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001218.Text) Then
+        If Not Decimal.TryParse(J001218.Text, Nothing) Then
             J001218.Text = 0
             If errflg = False Then errflg = True : errObj = J001218
         Else
@@ -834,7 +834,7 @@ Partial Public Class J07043F画
         End If
         '05月-控除計
         J001418.Text = StrConv(J001418.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001418.Text) Then
+        If Not Decimal.TryParse(J001418.Text, Nothing) Then
             J001418.Text = 0
             If errflg = False Then errflg = True : errObj = J001418
         Else
@@ -842,7 +842,7 @@ Partial Public Class J07043F画
         End If
         '05月-控除後の額
         J001518.Text = StrConv(J001518.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001518.Text) Then
+        If Not Decimal.TryParse(J001518.Text, Nothing) Then
             J001518.Text = 0
             If errflg = False Then errflg = True : errObj = J001518
         Else
@@ -850,7 +850,7 @@ Partial Public Class J07043F画
         End If
         '05月-課税対象手当
         J001618.Text = StrConv(J001618.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001618.Text) Then
+        If Not Decimal.TryParse(J001618.Text, Nothing) Then
             J001618.Text = 0
             If errflg = False Then errflg = True : errObj = J001618
         Else
@@ -865,7 +865,7 @@ Partial Public Class J07043F画
         ' From this row on there is no taxable allowance field, so each row checks four fields. A
         ' row's focus candidates end with the amount after deduction, suffix 5 followed by the row
         ' number plus one, for example J001519 here.
-        If Not IsNumeric(J001119.Text) Then
+        If Not Decimal.TryParse(J001119.Text, Nothing) Then
             J001119.Text = 0
             If errflg = False Then errflg = True : errObj = J001119
         Else
@@ -873,7 +873,7 @@ Partial Public Class J07043F画
         End If
         '06月-法定控除額
         J001219.Text = StrConv(J001219.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001219.Text) Then
+        If Not Decimal.TryParse(J001219.Text, Nothing) Then
             J001219.Text = 0
             If errflg = False Then errflg = True : errObj = J001219
         Else
@@ -881,7 +881,7 @@ Partial Public Class J07043F画
         End If
         '06月-控除計
         J001419.Text = StrConv(J001419.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001419.Text) Then
+        If Not Decimal.TryParse(J001419.Text, Nothing) Then
             J001419.Text = 0
             If errflg = False Then errflg = True : errObj = J001419
         Else
@@ -889,7 +889,7 @@ Partial Public Class J07043F画
         End If
         '06月-控除後の額
         J001519.Text = StrConv(J001519.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001519.Text) Then
+        If Not Decimal.TryParse(J001519.Text, Nothing) Then
             J001519.Text = 0
             If errflg = False Then errflg = True : errObj = J001519
         Else
@@ -901,7 +901,7 @@ Partial Public Class J07043F画
         '----------------------------------------------
         '07月-支給額
         J001120.Text = StrConv(J001120.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001120.Text) Then
+        If Not Decimal.TryParse(J001120.Text, Nothing) Then
             J001120.Text = 0
             If errflg = False Then errflg = True : errObj = J001120
         Else
@@ -909,7 +909,7 @@ Partial Public Class J07043F画
         End If
         '07月-法定控除額
         J001220.Text = StrConv(J001220.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001220.Text) Then
+        If Not Decimal.TryParse(J001220.Text, Nothing) Then
             J001220.Text = 0
             If errflg = False Then errflg = True : errObj = J001220
         Else
@@ -917,7 +917,7 @@ Partial Public Class J07043F画
         End If
         '07月-控除計
         J001420.Text = StrConv(J001420.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001420.Text) Then
+        If Not Decimal.TryParse(J001420.Text, Nothing) Then
             J001420.Text = 0
             If errflg = False Then errflg = True : errObj = J001420
         Else
@@ -925,7 +925,7 @@ Partial Public Class J07043F画
         End If
         '07月-控除後の額
         J001520.Text = StrConv(J001520.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001520.Text) Then
+        If Not Decimal.TryParse(J001520.Text, Nothing) Then
             J001520.Text = 0
             If errflg = False Then errflg = True : errObj = J001520
         Else
@@ -937,7 +937,7 @@ Partial Public Class J07043F画
         '----------------------------------------------
         '08月-支給額
         J001121.Text = StrConv(J001121.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001121.Text) Then
+        If Not Decimal.TryParse(J001121.Text, Nothing) Then
             J001121.Text = 0
             If errflg = False Then errflg = True : errObj = J001121
         Else
@@ -945,7 +945,7 @@ Partial Public Class J07043F画
         End If
         '08月-法定控除額
         J001221.Text = StrConv(J001221.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001221.Text) Then
+        If Not Decimal.TryParse(J001221.Text, Nothing) Then
             J001221.Text = 0
             If errflg = False Then errflg = True : errObj = J001221
         Else
@@ -953,7 +953,7 @@ Partial Public Class J07043F画
         End If
         '08月-控除計
         J001421.Text = StrConv(J001421.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001421.Text) Then
+        If Not Decimal.TryParse(J001421.Text, Nothing) Then
             J001421.Text = 0
             If errflg = False Then errflg = True : errObj = J001421
         Else
@@ -961,7 +961,7 @@ Partial Public Class J07043F画
         End If
         '08月-控除後の額
         J001521.Text = StrConv(J001521.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001521.Text) Then
+        If Not Decimal.TryParse(J001521.Text, Nothing) Then
             J001521.Text = 0
             If errflg = False Then errflg = True : errObj = J001521
         Else
@@ -973,7 +973,7 @@ Partial Public Class J07043F画
         '----------------------------------------------
         '09月-支給額
         J001122.Text = StrConv(J001122.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001122.Text) Then
+        If Not Decimal.TryParse(J001122.Text, Nothing) Then
             J001122.Text = 0
             If errflg = False Then errflg = True : errObj = J001122
         Else
@@ -981,7 +981,7 @@ Partial Public Class J07043F画
         End If
         '09月-法定控除額
         J001222.Text = StrConv(J001222.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001222.Text) Then
+        If Not Decimal.TryParse(J001222.Text, Nothing) Then
             J001222.Text = 0
             If errflg = False Then errflg = True : errObj = J001222
         Else
@@ -989,7 +989,7 @@ Partial Public Class J07043F画
         End If
         '09月-控除計
         J001422.Text = StrConv(J001422.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001422.Text) Then
+        If Not Decimal.TryParse(J001422.Text, Nothing) Then
             J001422.Text = 0
             If errflg = False Then errflg = True : errObj = J001422
         Else
@@ -997,7 +997,7 @@ Partial Public Class J07043F画
         End If
         '09月-控除後の額
         J001522.Text = StrConv(J001522.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001522.Text) Then
+        If Not Decimal.TryParse(J001522.Text, Nothing) Then
             J001522.Text = 0
             If errflg = False Then errflg = True : errObj = J001522
         Else
@@ -1009,7 +1009,7 @@ Partial Public Class J07043F画
         '----------------------------------------------
         '10月-支給額
         J001123.Text = StrConv(J001123.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001123.Text) Then
+        If Not Decimal.TryParse(J001123.Text, Nothing) Then
             J001123.Text = 0
             If errflg = False Then errflg = True : errObj = J001123
         Else
@@ -1017,7 +1017,7 @@ Partial Public Class J07043F画
         End If
         '10月-法定控除額
         J001223.Text = StrConv(J001223.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001223.Text) Then
+        If Not Decimal.TryParse(J001223.Text, Nothing) Then
             J001223.Text = 0
             If errflg = False Then errflg = True : errObj = J001223
         Else
@@ -1025,7 +1025,7 @@ Partial Public Class J07043F画
         End If
         '10月-控除計
         J001423.Text = StrConv(J001423.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001423.Text) Then
+        If Not Decimal.TryParse(J001423.Text, Nothing) Then
             J001423.Text = 0
             If errflg = False Then errflg = True : errObj = J001423
         Else
@@ -1033,7 +1033,7 @@ Partial Public Class J07043F画
         End If
         '10月-控除後の額
         J001523.Text = StrConv(J001523.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001523.Text) Then
+        If Not Decimal.TryParse(J001523.Text, Nothing) Then
             J001523.Text = 0
             If errflg = False Then errflg = True : errObj = J001523
         Else
@@ -1045,7 +1045,7 @@ Partial Public Class J07043F画
         '----------------------------------------------
         '11月-支給額
         J001124.Text = StrConv(J001124.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001124.Text) Then
+        If Not Decimal.TryParse(J001124.Text, Nothing) Then
             J001124.Text = 0
             If errflg = False Then errflg = True : errObj = J001124
         Else
@@ -1053,7 +1053,7 @@ Partial Public Class J07043F画
         End If
         '11月-法定控除額
         J001224.Text = StrConv(J001224.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001224.Text) Then
+        If Not Decimal.TryParse(J001224.Text, Nothing) Then
             J001224.Text = 0
             If errflg = False Then errflg = True : errObj = J001224
         Else
@@ -1061,7 +1061,7 @@ Partial Public Class J07043F画
         End If
         '11月-控除計
         J001424.Text = StrConv(J001424.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001424.Text) Then
+        If Not Decimal.TryParse(J001424.Text, Nothing) Then
             J001424.Text = 0
             If errflg = False Then errflg = True : errObj = J001424
         Else
@@ -1069,7 +1069,7 @@ Partial Public Class J07043F画
         End If
         '11月-控除後の額
         J001524.Text = StrConv(J001524.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001524.Text) Then
+        If Not Decimal.TryParse(J001524.Text, Nothing) Then
             J001524.Text = 0
             If errflg = False Then errflg = True : errObj = J001524
         Else
@@ -1081,7 +1081,7 @@ Partial Public Class J07043F画
         '----------------------------------------------
         '12月-支給額
         J001125.Text = StrConv(J001125.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001125.Text) Then
+        If Not Decimal.TryParse(J001125.Text, Nothing) Then
             J001125.Text = 0
             If errflg = False Then errflg = True : errObj = J001125
         Else
@@ -1089,7 +1089,7 @@ Partial Public Class J07043F画
         End If
         '12月-法定控除額
         J001225.Text = StrConv(J001225.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001225.Text) Then
+        If Not Decimal.TryParse(J001225.Text, Nothing) Then
             J001225.Text = 0
             If errflg = False Then errflg = True : errObj = J001225
         Else
@@ -1097,7 +1097,7 @@ Partial Public Class J07043F画
         End If
         '12月-控除計
         J001425.Text = StrConv(J001425.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001425.Text) Then
+        If Not Decimal.TryParse(J001425.Text, Nothing) Then
             J001425.Text = 0
             If errflg = False Then errflg = True : errObj = J001425
         Else
@@ -1105,7 +1105,7 @@ Partial Public Class J07043F画
         End If
         '12月-控除後の額
         J001525.Text = StrConv(J001525.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001525.Text) Then
+        If Not Decimal.TryParse(J001525.Text, Nothing) Then
             J001525.Text = 0
             If errflg = False Then errflg = True : errObj = J001525
         Else
@@ -1119,7 +1119,7 @@ Partial Public Class J07043F画
         J001126.Text = StrConv(J001126.Text, VbStrConv.Narrow, 0)
         ' The month labels restart at January a second time. Controls are still numbered by row,
         ' so this row uses suffix 26 whatever its label says.
-        If Not IsNumeric(J001126.Text) Then
+        If Not Decimal.TryParse(J001126.Text, Nothing) Then
             J001126.Text = 0
             If errflg = False Then errflg = True : errObj = J001126
         Else
@@ -1127,7 +1127,7 @@ Partial Public Class J07043F画
         End If
         '01月-法定控除額
         J001226.Text = StrConv(J001226.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001226.Text) Then
+        If Not Decimal.TryParse(J001226.Text, Nothing) Then
             J001226.Text = 0
             If errflg = False Then errflg = True : errObj = J001226
         Else
@@ -1135,7 +1135,7 @@ Partial Public Class J07043F画
         End If
         '01月-控除計
         J001426.Text = StrConv(J001426.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001426.Text) Then
+        If Not Decimal.TryParse(J001426.Text, Nothing) Then
             J001426.Text = 0
             If errflg = False Then errflg = True : errObj = J001426
         Else
@@ -1143,7 +1143,7 @@ Partial Public Class J07043F画
         End If
         '01月-控除後の額
         J001526.Text = StrConv(J001526.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001526.Text) Then
+        If Not Decimal.TryParse(J001526.Text, Nothing) Then
             J001526.Text = 0
             If errflg = False Then errflg = True : errObj = J001526
         Else
@@ -1155,7 +1155,7 @@ Partial Public Class J07043F画
         '----------------------------------------------
         '02月-支給額
         J001127.Text = StrConv(J001127.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001127.Text) Then
+        If Not Decimal.TryParse(J001127.Text, Nothing) Then
             J001127.Text = 0
             If errflg = False Then errflg = True : errObj = J001127
         Else
@@ -1163,7 +1163,7 @@ Partial Public Class J07043F画
         End If
         '02月-法定控除額
         J001227.Text = StrConv(J001227.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001227.Text) Then
+        If Not Decimal.TryParse(J001227.Text, Nothing) Then
             J001227.Text = 0
             If errflg = False Then errflg = True : errObj = J001227
         Else
@@ -1171,7 +1171,7 @@ Partial Public Class J07043F画
         End If
         '02月-控除計
         J001427.Text = StrConv(J001427.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001427.Text) Then
+        If Not Decimal.TryParse(J001427.Text, Nothing) Then
             J001427.Text = 0
             If errflg = False Then errflg = True : errObj = J001427
         Else
@@ -1179,7 +1179,7 @@ Partial Public Class J07043F画
         End If
         '02月-控除後の額
         J001527.Text = StrConv(J001527.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001527.Text) Then
+        If Not Decimal.TryParse(J001527.Text, Nothing) Then
             J001527.Text = 0
             If errflg = False Then errflg = True : errObj = J001527
         Else
@@ -1191,7 +1191,7 @@ Partial Public Class J07043F画
         '----------------------------------------------
         '03月-支給額
         J001128.Text = StrConv(J001128.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001128.Text) Then
+        If Not Decimal.TryParse(J001128.Text, Nothing) Then
             J001128.Text = 0
             If errflg = False Then errflg = True : errObj = J001128
         Else
@@ -1199,7 +1199,7 @@ Partial Public Class J07043F画
         End If
         '03月-法定控除額
         J001228.Text = StrConv(J001228.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001228.Text) Then
+        If Not Decimal.TryParse(J001228.Text, Nothing) Then
             J001228.Text = 0
             If errflg = False Then errflg = True : errObj = J001228
         Else
@@ -1207,7 +1207,7 @@ Partial Public Class J07043F画
         End If
         '03月-控除計
         J001428.Text = StrConv(J001428.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001428.Text) Then
+        If Not Decimal.TryParse(J001428.Text, Nothing) Then
             J001428.Text = 0
             If errflg = False Then errflg = True : errObj = J001428
         Else
@@ -1215,7 +1215,7 @@ Partial Public Class J07043F画
         End If
         '03月-控除後の額
         J001528.Text = StrConv(J001528.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001528.Text) Then
+        If Not Decimal.TryParse(J001528.Text, Nothing) Then
             J001528.Text = 0
             If errflg = False Then errflg = True : errObj = J001528
         Else
@@ -1227,7 +1227,7 @@ Partial Public Class J07043F画
         '----------------------------------------------
         '04月-支給額
         J001129.Text = StrConv(J001129.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001129.Text) Then
+        If Not Decimal.TryParse(J001129.Text, Nothing) Then
             J001129.Text = 0
             If errflg = False Then errflg = True : errObj = J001129
         Else
@@ -1235,7 +1235,7 @@ Partial Public Class J07043F画
         End If
         '04月-法定控除額
         J001229.Text = StrConv(J001229.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001229.Text) Then
+        If Not Decimal.TryParse(J001229.Text, Nothing) Then
             J001229.Text = 0
             If errflg = False Then errflg = True : errObj = J001229
         Else
@@ -1243,7 +1243,7 @@ Partial Public Class J07043F画
         End If
         '04月-控除計
         J001429.Text = StrConv(J001429.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001429.Text) Then
+        If Not Decimal.TryParse(J001429.Text, Nothing) Then
             J001429.Text = 0
             If errflg = False Then errflg = True : errObj = J001429
         Else
@@ -1251,7 +1251,7 @@ Partial Public Class J07043F画
         End If
         '04月-控除後の額
         J001529.Text = StrConv(J001529.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001529.Text) Then
+        If Not Decimal.TryParse(J001529.Text, Nothing) Then
             J001529.Text = 0
             If errflg = False Then errflg = True : errObj = J001529
         Else
@@ -1263,7 +1263,7 @@ Partial Public Class J07043F画
         '----------------------------------------------
         '05月-支給額
         J001130.Text = StrConv(J001130.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001130.Text) Then
+        If Not Decimal.TryParse(J001130.Text, Nothing) Then
             J001130.Text = 0
             If errflg = False Then errflg = True : errObj = J001130
         Else
@@ -1271,7 +1271,7 @@ Partial Public Class J07043F画
         End If
         '05月-法定控除額
         J001230.Text = StrConv(J001230.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001230.Text) Then
+        If Not Decimal.TryParse(J001230.Text, Nothing) Then
             J001230.Text = 0
             If errflg = False Then errflg = True : errObj = J001230
         Else
@@ -1279,7 +1279,7 @@ Partial Public Class J07043F画
         End If
         '05月-控除計
         J001430.Text = StrConv(J001430.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001430.Text) Then
+        If Not Decimal.TryParse(J001430.Text, Nothing) Then
             J001430.Text = 0
             If errflg = False Then errflg = True : errObj = J001430
         Else
@@ -1287,7 +1287,7 @@ Partial Public Class J07043F画
         End If
         '05月-控除後の額
         J001530.Text = StrConv(J001530.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001530.Text) Then
+        If Not Decimal.TryParse(J001530.Text, Nothing) Then
             J001530.Text = 0
             If errflg = False Then errflg = True : errObj = J001530
         Else
@@ -1299,7 +1299,7 @@ Partial Public Class J07043F画
         '----------------------------------------------
         '06月-支給額
         J001131.Text = StrConv(J001131.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001131.Text) Then
+        If Not Decimal.TryParse(J001131.Text, Nothing) Then
             J001131.Text = 0
             If errflg = False Then errflg = True : errObj = J001131
         Else
@@ -1307,7 +1307,7 @@ Partial Public Class J07043F画
         End If
         '06月-法定控除額
         J001231.Text = StrConv(J001231.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001231.Text) Then
+        If Not Decimal.TryParse(J001231.Text, Nothing) Then
             J001231.Text = 0
             If errflg = False Then errflg = True : errObj = J001231
         Else
@@ -1315,7 +1315,7 @@ Partial Public Class J07043F画
         End If
         '06月-控除計
         J001431.Text = StrConv(J001431.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001431.Text) Then
+        If Not Decimal.TryParse(J001431.Text, Nothing) Then
             J001431.Text = 0
             If errflg = False Then errflg = True : errObj = J001431
         Else
@@ -1323,7 +1323,7 @@ Partial Public Class J07043F画
         End If
         '06月-控除後の額
         J001531.Text = StrConv(J001531.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001531.Text) Then
+        If Not Decimal.TryParse(J001531.Text, Nothing) Then
             J001531.Text = 0
             If errflg = False Then errflg = True : errObj = J001531
         Else
@@ -1335,7 +1335,7 @@ Partial Public Class J07043F画
         '----------------------------------------------
         '07月-支給額
         J001132.Text = StrConv(J001132.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001132.Text) Then
+        If Not Decimal.TryParse(J001132.Text, Nothing) Then
             J001132.Text = 0
             If errflg = False Then errflg = True : errObj = J001132
         Else
@@ -1343,7 +1343,7 @@ Partial Public Class J07043F画
         End If
         '07月-法定控除額
         J001232.Text = StrConv(J001232.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001232.Text) Then
+        If Not Decimal.TryParse(J001232.Text, Nothing) Then
             J001232.Text = 0
             If errflg = False Then errflg = True : errObj = J001232
         Else
@@ -1351,7 +1351,7 @@ Partial Public Class J07043F画
         End If
         '07月-控除計
         J001432.Text = StrConv(J001432.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001432.Text) Then
+        If Not Decimal.TryParse(J001432.Text, Nothing) Then
             J001432.Text = 0
             If errflg = False Then errflg = True : errObj = J001432
         Else
@@ -1359,7 +1359,7 @@ Partial Public Class J07043F画
         End If
         '07月-控除後の額
         J001532.Text = StrConv(J001532.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001532.Text) Then
+        If Not Decimal.TryParse(J001532.Text, Nothing) Then
             J001532.Text = 0
             If errflg = False Then errflg = True : errObj = J001532
         Else
@@ -1371,7 +1371,7 @@ Partial Public Class J07043F画
         '----------------------------------------------
         '08月-支給額
         J001133.Text = StrConv(J001133.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001133.Text) Then
+        If Not Decimal.TryParse(J001133.Text, Nothing) Then
             J001133.Text = 0
             If errflg = False Then errflg = True : errObj = J001133
         Else
@@ -1379,7 +1379,7 @@ Partial Public Class J07043F画
         End If
         '08月-法定控除額
         J001233.Text = StrConv(J001233.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001233.Text) Then
+        If Not Decimal.TryParse(J001233.Text, Nothing) Then
             J001233.Text = 0
             If errflg = False Then errflg = True : errObj = J001233
         Else
@@ -1387,7 +1387,7 @@ Partial Public Class J07043F画
         End If
         '08月-控除計
         J001433.Text = StrConv(J001433.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001433.Text) Then
+        If Not Decimal.TryParse(J001433.Text, Nothing) Then
             J001433.Text = 0
             If errflg = False Then errflg = True : errObj = J001433
         Else
@@ -1395,7 +1395,7 @@ Partial Public Class J07043F画
         End If
         '08月-控除後の額
         J001533.Text = StrConv(J001533.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001533.Text) Then
+        If Not Decimal.TryParse(J001533.Text, Nothing) Then
             J001533.Text = 0
             If errflg = False Then errflg = True : errObj = J001533
         Else
@@ -1407,7 +1407,7 @@ Partial Public Class J07043F画
         '----------------------------------------------
         '09月-支給額
         J001134.Text = StrConv(J001134.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001134.Text) Then
+        If Not Decimal.TryParse(J001134.Text, Nothing) Then
             J001134.Text = 0
             If errflg = False Then errflg = True : errObj = J001134
         Else
@@ -1415,7 +1415,7 @@ Partial Public Class J07043F画
         End If
         '09月-法定控除額
         J001234.Text = StrConv(J001234.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001234.Text) Then
+        If Not Decimal.TryParse(J001234.Text, Nothing) Then
             J001234.Text = 0
             If errflg = False Then errflg = True : errObj = J001234
         Else
@@ -1423,7 +1423,7 @@ Partial Public Class J07043F画
         End If
         '09月-控除計
         J001434.Text = StrConv(J001434.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001434.Text) Then
+        If Not Decimal.TryParse(J001434.Text, Nothing) Then
             J001434.Text = 0
             If errflg = False Then errflg = True : errObj = J001434
         Else
@@ -1431,7 +1431,7 @@ Partial Public Class J07043F画
         End If
         '09月-控除後の額
         J001534.Text = StrConv(J001534.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001534.Text) Then
+        If Not Decimal.TryParse(J001534.Text, Nothing) Then
             J001534.Text = 0
             If errflg = False Then errflg = True : errObj = J001534
         Else
@@ -1443,7 +1443,7 @@ Partial Public Class J07043F画
         '----------------------------------------------
         '10月-支給額
         J001135.Text = StrConv(J001135.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001135.Text) Then
+        If Not Decimal.TryParse(J001135.Text, Nothing) Then
             J001135.Text = 0
             If errflg = False Then errflg = True : errObj = J001135
         Else
@@ -1451,7 +1451,7 @@ Partial Public Class J07043F画
         End If
         '10月-法定控除額
         J001235.Text = StrConv(J001235.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001235.Text) Then
+        If Not Decimal.TryParse(J001235.Text, Nothing) Then
             J001235.Text = 0
             If errflg = False Then errflg = True : errObj = J001235
         Else
@@ -1459,7 +1459,7 @@ Partial Public Class J07043F画
         End If
         '10月-控除計
         J001435.Text = StrConv(J001435.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001435.Text) Then
+        If Not Decimal.TryParse(J001435.Text, Nothing) Then
             J001435.Text = 0
             If errflg = False Then errflg = True : errObj = J001435
         Else
@@ -1467,7 +1467,7 @@ Partial Public Class J07043F画
         End If
         '10月-控除後の額
         J001535.Text = StrConv(J001535.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001535.Text) Then
+        If Not Decimal.TryParse(J001535.Text, Nothing) Then
             J001535.Text = 0
             If errflg = False Then errflg = True : errObj = J001535
         Else
@@ -1481,7 +1481,7 @@ Partial Public Class J07043F画
         J001136.Text = StrConv(J001136.Text, VbStrConv.Narrow, 0)
         ' This is the final row, suffix 36. A failure here takes focus only when every earlier
         ' field in the order was valid.
-        If Not IsNumeric(J001136.Text) Then
+        If Not Decimal.TryParse(J001136.Text, Nothing) Then
             J001136.Text = 0
             If errflg = False Then errflg = True : errObj = J001136
         Else
@@ -1489,7 +1489,7 @@ Partial Public Class J07043F画
         End If
         '11月-法定控除額
         J001236.Text = StrConv(J001236.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001236.Text) Then
+        If Not Decimal.TryParse(J001236.Text, Nothing) Then
             J001236.Text = 0
             If errflg = False Then errflg = True : errObj = J001236
         Else
@@ -1497,7 +1497,7 @@ Partial Public Class J07043F画
         End If
         '11月-控除計
         J001436.Text = StrConv(J001436.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001436.Text) Then
+        If Not Decimal.TryParse(J001436.Text, Nothing) Then
             J001436.Text = 0
             If errflg = False Then errflg = True : errObj = J001436
         Else
@@ -1507,7 +1507,7 @@ Partial Public Class J07043F画
         J001536.Text = StrConv(J001536.Text, VbStrConv.Narrow, 0)
         ' This is the last field checked. After this block, every field on the screen holds either
         ' "0" or a comma-grouped whole number, whether or not any check failed.
-        If Not IsNumeric(J001536.Text) Then
+        If Not Decimal.TryParse(J001536.Text, Nothing) Then
             J001536.Text = 0
             If errflg = False Then errflg = True : errObj = J001536
         Else

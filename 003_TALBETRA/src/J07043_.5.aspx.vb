@@ -15,9 +15,9 @@ Partial Public Class J07043画
         Dim chk_obj As TextBox = Nothing
         '-----工事一覧-----'
         J0011.Text = StrConv(J0011.Text, VbStrConv.Narrow)
-        ' IsNumeric("") is False, so a box left blank is treated as invalid. It is reset to 0 and
+        ' Decimal.TryParse("") is False, so a box left blank is treated as invalid. It is reset to 0 and
         ' can take the focus like any other bad entry.
-        If Not IsNumeric(J0011.Text) Then
+        If Not Decimal.TryParse(J0011.Text, Nothing) Then
             ' The integer 0 is assigned as the text "0". That value passes this same check, so
             ' resubmitting without editing the box succeeds and stores zero.
             J0011.Text = 0
@@ -36,7 +36,7 @@ Partial Public Class J07043画
         End If
         '-----工事一覧-----'
         J0012.Text = StrConv(J0012.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0012.Text) Then
+        If Not Decimal.TryParse(J0012.Text, Nothing) Then
             J0012.Text = 0
             If chk_err = False Then
                 chk_err = True
@@ -44,13 +44,13 @@ Partial Public Class J07043画
             End If
         Else
             ' Formatted text such as "1,234" is read back on the next postback. It must still pass
-            ' IsNumeric and Decimal.Parse there, and both accept the current culture's group
+            ' Decimal.TryParse and Decimal.Parse there, and both accept the current culture's group
             ' separator.
             J0012.Text = String.Format("{0:###,###,###,##0}", CDec(J0012.Text))
         End If
         '-----工事一覧-----'
         J0015.Text = StrConv(J0015.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0015.Text) Then
+        If Not Decimal.TryParse(J0015.Text, Nothing) Then
             J0015.Text = 0
             If chk_err = False Then
                 chk_err = True
@@ -61,7 +61,7 @@ Partial Public Class J07043画
         End If
         '-----工事一覧-----'
         J0016.Text = StrConv(J0016.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0016.Text) Then
+        If Not Decimal.TryParse(J0016.Text, Nothing) Then
             J0016.Text = 0
             If chk_err = False Then
                 chk_err = True
@@ -72,7 +72,7 @@ Partial Public Class J07043画
         End If
         '-----工事一覧-----'
         J0017.Text = StrConv(J0017.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0017.Text) Then
+        If Not Decimal.TryParse(J0017.Text, Nothing) Then
             J0017.Text = 0
             If chk_err = False Then
                 chk_err = True
@@ -83,7 +83,7 @@ Partial Public Class J07043画
         End If
         '-----業務委託-----'
         J0031.Text = StrConv(J0031.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0031.Text) Then
+        If Not Decimal.TryParse(J0031.Text, Nothing) Then
             J0031.Text = 0
             If chk_err = False Then
                 chk_err = True
@@ -94,7 +94,7 @@ Partial Public Class J07043画
         End If
         '-----業務委託-----'
         J0032.Text = StrConv(J0032.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0032.Text) Then
+        If Not Decimal.TryParse(J0032.Text, Nothing) Then
             J0032.Text = 0
             If chk_err = False Then
                 chk_err = True
@@ -105,7 +105,7 @@ Partial Public Class J07043画
         End If
         '-----業務委託-----'
         J0035.Text = StrConv(J0035.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0035.Text) Then
+        If Not Decimal.TryParse(J0035.Text, Nothing) Then
             J0035.Text = 0
             If chk_err = False Then
                 chk_err = True
@@ -116,7 +116,7 @@ Partial Public Class J07043画
         End If
         '-----業務委託-----'
         J0036.Text = StrConv(J0036.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0036.Text) Then
+        If Not Decimal.TryParse(J0036.Text, Nothing) Then
             J0036.Text = 0
             If chk_err = False Then
                 chk_err = True
@@ -127,7 +127,7 @@ Partial Public Class J07043画
         End If
         '-----業務委託-----'
         J0037.Text = StrConv(J0037.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0037.Text) Then
+        If Not Decimal.TryParse(J0037.Text, Nothing) Then
             J0037.Text = 0
             If chk_err = False Then
                 chk_err = True
@@ -138,7 +138,7 @@ Partial Public Class J07043画
         End If
         '-----物品の製造-----'
         J0051.Text = StrConv(J0051.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0051.Text) Then
+        If Not Decimal.TryParse(J0051.Text, Nothing) Then
             J0051.Text = 0
             If chk_err = False Then
                 chk_err = True
@@ -149,7 +149,7 @@ Partial Public Class J07043画
         End If
         '-----物品の製造-----'
         J0052.Text = StrConv(J0052.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0052.Text) Then
+        If Not Decimal.TryParse(J0052.Text, Nothing) Then
             J0052.Text = 0
             If chk_err = False Then
                 chk_err = True
@@ -160,7 +160,7 @@ Partial Public Class J07043画
         End If
         '-----物品の製造-----'
         J0055.Text = StrConv(J0055.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0055.Text) Then
+        If Not Decimal.TryParse(J0055.Text, Nothing) Then
             J0055.Text = 0
             If chk_err = False Then
                 chk_err = True
@@ -171,7 +171,7 @@ Partial Public Class J07043画
         End If
         '-----物品の製造-----'
         J0056.Text = StrConv(J0056.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0056.Text) Then
+        If Not Decimal.TryParse(J0056.Text, Nothing) Then
             J0056.Text = 0
             If chk_err = False Then
                 chk_err = True
@@ -182,7 +182,7 @@ Partial Public Class J07043画
         End If
         '-----物品の製造-----'
         J0057.Text = StrConv(J0057.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0057.Text) Then
+        If Not Decimal.TryParse(J0057.Text, Nothing) Then
             J0057.Text = 0
             If chk_err = False Then
                 chk_err = True
@@ -193,7 +193,7 @@ Partial Public Class J07043画
         End If
         '-----物品の販売-----'
         J0071.Text = StrConv(J0071.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0071.Text) Then
+        If Not Decimal.TryParse(J0071.Text, Nothing) Then
             J0071.Text = 0
             If chk_err = False Then
                 chk_err = True
@@ -204,7 +204,7 @@ Partial Public Class J07043画
         End If
         '-----物品の販売-----'
         J0072.Text = StrConv(J0072.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0072.Text) Then
+        If Not Decimal.TryParse(J0072.Text, Nothing) Then
             J0072.Text = 0
             If chk_err = False Then
                 chk_err = True
@@ -215,7 +215,7 @@ Partial Public Class J07043画
         End If
         '-----物品の販売-----'
         J0075.Text = StrConv(J0075.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0075.Text) Then
+        If Not Decimal.TryParse(J0075.Text, Nothing) Then
             J0075.Text = 0
             If chk_err = False Then
                 chk_err = True
@@ -226,7 +226,7 @@ Partial Public Class J07043画
         End If
         '-----物品の販売-----'
         J0076.Text = StrConv(J0076.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0076.Text) Then
+        If Not Decimal.TryParse(J0076.Text, Nothing) Then
             J0076.Text = 0
             If chk_err = False Then
                 chk_err = True
@@ -237,7 +237,7 @@ Partial Public Class J07043画
         End If
         '-----役務の提供等-----'
         J0091.Text = StrConv(J0091.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0091.Text) Then
+        If Not Decimal.TryParse(J0091.Text, Nothing) Then
             J0091.Text = 0
             If chk_err = False Then
                 chk_err = True
@@ -248,7 +248,7 @@ Partial Public Class J07043画
         End If
         '-----役務の提供等-----'
         J0092.Text = StrConv(J0092.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0092.Text) Then
+        If Not Decimal.TryParse(J0092.Text, Nothing) Then
             J0092.Text = 0
             If chk_err = False Then
                 chk_err = True
@@ -259,7 +259,7 @@ Partial Public Class J07043画
         End If
         '-----役務の提供等-----'
         J0095.Text = StrConv(J0095.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0095.Text) Then
+        If Not Decimal.TryParse(J0095.Text, Nothing) Then
             J0095.Text = 0
             If chk_err = False Then
                 chk_err = True
@@ -270,7 +270,7 @@ Partial Public Class J07043画
         End If
         '-----役務の提供等-----'
         J0096.Text = StrConv(J0096.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0096.Text) Then
+        If Not Decimal.TryParse(J0096.Text, Nothing) Then
             J0096.Text = 0
             If chk_err = False Then
                 chk_err = True
@@ -281,7 +281,7 @@ Partial Public Class J07043画
         End If
         '-----物品製造等請負-----'
         J0111.Text = StrConv(J0111.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0111.Text) Then
+        If Not Decimal.TryParse(J0111.Text, Nothing) Then
             J0111.Text = 0
             If chk_err = False Then
                 chk_err = True
@@ -292,7 +292,7 @@ Partial Public Class J07043画
         End If
         '-----物品製造等請負-----'
         J0112.Text = StrConv(J0112.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0112.Text) Then
+        If Not Decimal.TryParse(J0112.Text, Nothing) Then
             J0112.Text = 0
             If chk_err = False Then
                 chk_err = True
@@ -303,7 +303,7 @@ Partial Public Class J07043画
         End If
         '-----物品製造等請負-----'
         J0115.Text = StrConv(J0115.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0115.Text) Then
+        If Not Decimal.TryParse(J0115.Text, Nothing) Then
             J0115.Text = 0
             If chk_err = False Then
                 chk_err = True
@@ -314,7 +314,7 @@ Partial Public Class J07043画
         End If
         '-----物品製造等請負-----'
         J0116.Text = StrConv(J0116.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0116.Text) Then
+        If Not Decimal.TryParse(J0116.Text, Nothing) Then
             J0116.Text = 0
             If chk_err = False Then
                 chk_err = True
@@ -325,7 +325,7 @@ Partial Public Class J07043画
         End If
         '-----物品の買受-----'
         J0131.Text = StrConv(J0131.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0131.Text) Then
+        If Not Decimal.TryParse(J0131.Text, Nothing) Then
             J0131.Text = 0
             If chk_err = False Then
                 chk_err = True
@@ -336,7 +336,7 @@ Partial Public Class J07043画
         End If
         '-----物品の買受-----'
         J0132.Text = StrConv(J0132.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0132.Text) Then
+        If Not Decimal.TryParse(J0132.Text, Nothing) Then
             J0132.Text = 0
             If chk_err = False Then
                 chk_err = True
@@ -347,7 +347,7 @@ Partial Public Class J07043画
         End If
         '-----物品の買受-----'
         J0135.Text = StrConv(J0135.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0135.Text) Then
+        If Not Decimal.TryParse(J0135.Text, Nothing) Then
             J0135.Text = 0
             If chk_err = False Then
                 chk_err = True
@@ -358,7 +358,7 @@ Partial Public Class J07043画
         End If
         '-----物品の買受-----'
         J0136.Text = StrConv(J0136.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0136.Text) Then
+        If Not Decimal.TryParse(J0136.Text, Nothing) Then
             J0136.Text = 0
             If chk_err = False Then
                 chk_err = True
@@ -369,7 +369,7 @@ Partial Public Class J07043画
         End If
         '-----物品の買受-----'
         J0137.Text = StrConv(J0137.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0137.Text) Then
+        If Not Decimal.TryParse(J0137.Text, Nothing) Then
             J0137.Text = 0
             If chk_err = False Then
                 chk_err = True
@@ -380,7 +380,7 @@ Partial Public Class J07043画
         End If
         '-----物品の売払-----'
         J0141.Text = StrConv(J0141.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0141.Text) Then
+        If Not Decimal.TryParse(J0141.Text, Nothing) Then
             J0141.Text = 0
             If chk_err = False Then
                 chk_err = True
@@ -391,7 +391,7 @@ Partial Public Class J07043画
         End If
         '-----物品の売払-----'
         J0142.Text = StrConv(J0142.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0142.Text) Then
+        If Not Decimal.TryParse(J0142.Text, Nothing) Then
             J0142.Text = 0
             If chk_err = False Then
                 chk_err = True
@@ -402,7 +402,7 @@ Partial Public Class J07043画
         End If
         '-----物品の売払-----'
         J0145.Text = StrConv(J0145.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0145.Text) Then
+        If Not Decimal.TryParse(J0145.Text, Nothing) Then
             J0145.Text = 0
             If chk_err = False Then
                 chk_err = True
@@ -413,7 +413,7 @@ Partial Public Class J07043画
         End If
         '-----物品の売払-----'
         J0146.Text = StrConv(J0146.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0146.Text) Then
+        If Not Decimal.TryParse(J0146.Text, Nothing) Then
             J0146.Text = 0
             If chk_err = False Then
                 chk_err = True
@@ -424,7 +424,7 @@ Partial Public Class J07043画
         End If
         '-----物品の売払-----'
         J0147.Text = StrConv(J0147.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0147.Text) Then
+        If Not Decimal.TryParse(J0147.Text, Nothing) Then
             J0147.Text = 0
             If chk_err = False Then
                 chk_err = True
@@ -435,7 +435,7 @@ Partial Public Class J07043画
         End If
         '-----物品の貸付-----'
         J0161.Text = StrConv(J0161.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0161.Text) Then
+        If Not Decimal.TryParse(J0161.Text, Nothing) Then
             J0161.Text = 0
             If chk_err = False Then
                 chk_err = True
@@ -446,7 +446,7 @@ Partial Public Class J07043画
         End If
         '-----物品の貸付-----'
         J0162.Text = StrConv(J0162.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0162.Text) Then
+        If Not Decimal.TryParse(J0162.Text, Nothing) Then
             J0162.Text = 0
             If chk_err = False Then
                 chk_err = True
@@ -457,7 +457,7 @@ Partial Public Class J07043画
         End If
         '-----物品の貸付-----'
         J0165.Text = StrConv(J0165.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0165.Text) Then
+        If Not Decimal.TryParse(J0165.Text, Nothing) Then
             J0165.Text = 0
             If chk_err = False Then
                 chk_err = True
@@ -468,7 +468,7 @@ Partial Public Class J07043画
         End If
         '-----物品の貸付-----'
         J0166.Text = StrConv(J0166.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0166.Text) Then
+        If Not Decimal.TryParse(J0166.Text, Nothing) Then
             J0166.Text = 0
             If chk_err = False Then
                 chk_err = True
@@ -479,7 +479,7 @@ Partial Public Class J07043画
         End If
         '-----物品の貸付-----'
         J0167.Text = StrConv(J0167.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0167.Text) Then
+        If Not Decimal.TryParse(J0167.Text, Nothing) Then
             J0167.Text = 0
             If chk_err = False Then
                 chk_err = True
@@ -491,7 +491,7 @@ Partial Public Class J07043画
         ' The remaining boxes follow the same normalize, check and format rule as the sections
         ' above.
         J0171.Text = StrConv(J0171.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0171.Text) Then
+        If Not Decimal.TryParse(J0171.Text, Nothing) Then
             J0171.Text = 0
             If chk_err = False Then
                 chk_err = True
@@ -501,7 +501,7 @@ Partial Public Class J07043画
             J0171.Text = String.Format("{0:###,###,###,##0}", CDec(J0171.Text))
         End If
         J0172.Text = StrConv(J0172.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0172.Text) Then
+        If Not Decimal.TryParse(J0172.Text, Nothing) Then
             J0172.Text = 0
             If chk_err = False Then
                 chk_err = True
@@ -511,7 +511,7 @@ Partial Public Class J07043画
             J0172.Text = String.Format("{0:###,###,###,##0}", CDec(J0172.Text))
         End If
         J0175.Text = StrConv(J0175.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0175.Text) Then
+        If Not Decimal.TryParse(J0175.Text, Nothing) Then
             J0175.Text = 0
             If chk_err = False Then
                 chk_err = True
@@ -521,7 +521,7 @@ Partial Public Class J07043画
             J0175.Text = String.Format("{0:###,###,###,##0}", CDec(J0175.Text))
         End If
         J0176.Text = StrConv(J0176.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0176.Text) Then
+        If Not Decimal.TryParse(J0176.Text, Nothing) Then
             J0176.Text = 0
             If chk_err = False Then
                 chk_err = True
@@ -531,7 +531,7 @@ Partial Public Class J07043画
             J0176.Text = String.Format("{0:###,###,###,##0}", CDec(J0176.Text))
         End If
         J0177.Text = StrConv(J0177.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0177.Text) Then
+        If Not Decimal.TryParse(J0177.Text, Nothing) Then
             J0177.Text = 0
             If chk_err = False Then
                 chk_err = True

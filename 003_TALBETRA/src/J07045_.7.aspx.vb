@@ -17,10 +17,10 @@ Partial Public Class J07045画
 
         '数値チェック(整数)
         J0011.Text = StrConv(J0011.Text, VbStrConv.Narrow, 0)
-        ' The narrowing above has to run first, because IsNumeric does not treat full-width digits
+        ' The narrowing above has to run first, because Decimal.TryParse does not treat full-width digits
         ' as a number. "１２３" passes only after it has become "123". An empty or blank box is not
         ' numeric, so it is reset to 0 and counted as an error.
-        If Not IsNumeric(J0011.Text) Then
+        If Not Decimal.TryParse(J0011.Text, Nothing) Then
             ' The user's invalid text is replaced before the warning is shown, so it cannot be
             ' seen or corrected afterwards. "0" is the same text the formatter gives for zero, so
             ' a reset box passes the next check unchanged.
@@ -46,7 +46,7 @@ Partial Public Class J07045画
         ' This block and every one after it repeat the J0011 steps for one more box: narrow, test,
         ' then either zero it or reformat it. A new numeric box needs its own block here, placed
         ' where its focus priority should be.
-        If Not IsNumeric(J0012.Text) Then
+        If Not Decimal.TryParse(J0012.Text, Nothing) Then
             J0012.Text = CStr(0)
             If flg = False Then
                 flg = True
@@ -57,7 +57,7 @@ Partial Public Class J07045画
         End If
         '数値チェック(整数)
         J0015.Text = StrConv(J0015.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0015.Text) Then
+        If Not Decimal.TryParse(J0015.Text, Nothing) Then
             J0015.Text = CStr(0)
             If flg = False Then
                 flg = True
@@ -68,7 +68,7 @@ Partial Public Class J07045画
         End If
         '数値チェック(整数)
         J0016.Text = StrConv(J0016.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0016.Text) Then
+        If Not Decimal.TryParse(J0016.Text, Nothing) Then
             J0016.Text = CStr(0)
             If flg = False Then
                 flg = True
@@ -79,7 +79,7 @@ Partial Public Class J07045画
         End If
         '数値チェック(整数)
         J0017.Text = StrConv(J0017.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0017.Text) Then
+        If Not Decimal.TryParse(J0017.Text, Nothing) Then
             J0017.Text = CStr(0)
             If flg = False Then
                 flg = True
@@ -90,7 +90,7 @@ Partial Public Class J07045画
         End If
         '数値チェック(整数)
         J0031.Text = StrConv(J0031.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0031.Text) Then
+        If Not Decimal.TryParse(J0031.Text, Nothing) Then
             J0031.Text = CStr(0)
             If flg = False Then
                 flg = True
@@ -101,7 +101,7 @@ Partial Public Class J07045画
         End If
         '数値チェック(整数)
         J0032.Text = StrConv(J0032.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0032.Text) Then
+        If Not Decimal.TryParse(J0032.Text, Nothing) Then
             J0032.Text = CStr(0)
             If flg = False Then
                 flg = True
@@ -112,7 +112,7 @@ Partial Public Class J07045画
         End If
         '数値チェック(整数)
         J0035.Text = StrConv(J0035.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0035.Text) Then
+        If Not Decimal.TryParse(J0035.Text, Nothing) Then
             J0035.Text = CStr(0)
             If flg = False Then
                 flg = True
@@ -123,7 +123,7 @@ Partial Public Class J07045画
         End If
         '数値チェック(整数)
         J0036.Text = StrConv(J0036.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0036.Text) Then
+        If Not Decimal.TryParse(J0036.Text, Nothing) Then
             J0036.Text = CStr(0)
             If flg = False Then
                 flg = True
@@ -134,7 +134,7 @@ Partial Public Class J07045画
         End If
         '数値チェック(整数)
         J0037.Text = StrConv(J0037.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0037.Text) Then
+        If Not Decimal.TryParse(J0037.Text, Nothing) Then
             J0037.Text = CStr(0)
             If flg = False Then
                 flg = True
@@ -145,7 +145,7 @@ Partial Public Class J07045画
         End If
         '数値チェック(整数)
         J0051.Text = StrConv(J0051.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0051.Text) Then
+        If Not Decimal.TryParse(J0051.Text, Nothing) Then
             J0051.Text = CStr(0)
             If flg = False Then
                 flg = True
@@ -156,7 +156,7 @@ Partial Public Class J07045画
         End If
         '数値チェック(整数)
         J0052.Text = StrConv(J0052.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0052.Text) Then
+        If Not Decimal.TryParse(J0052.Text, Nothing) Then
             J0052.Text = CStr(0)
             If flg = False Then
                 flg = True
@@ -167,7 +167,7 @@ Partial Public Class J07045画
         End If
         '数値チェック(整数)
         J0055.Text = StrConv(J0055.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0055.Text) Then
+        If Not Decimal.TryParse(J0055.Text, Nothing) Then
             J0055.Text = CStr(0)
             If flg = False Then
                 flg = True
@@ -178,7 +178,7 @@ Partial Public Class J07045画
         End If
         '数値チェック(整数)
         J0056.Text = StrConv(J0056.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0056.Text) Then
+        If Not Decimal.TryParse(J0056.Text, Nothing) Then
             J0056.Text = CStr(0)
             If flg = False Then
                 flg = True
@@ -189,7 +189,7 @@ Partial Public Class J07045画
         End If
         '数値チェック(整数)
         J0057.Text = StrConv(J0057.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0057.Text) Then
+        If Not Decimal.TryParse(J0057.Text, Nothing) Then
             J0057.Text = CStr(0)
             If flg = False Then
                 flg = True
@@ -200,7 +200,7 @@ Partial Public Class J07045画
         End If
         '数値チェック(整数)
         J0071.Text = StrConv(J0071.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0071.Text) Then
+        If Not Decimal.TryParse(J0071.Text, Nothing) Then
             J0071.Text = CStr(0)
             If flg = False Then
                 flg = True
@@ -211,7 +211,7 @@ Partial Public Class J07045画
         End If
         '数値チェック(整数)
         J0072.Text = StrConv(J0072.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0072.Text) Then
+        If Not Decimal.TryParse(J0072.Text, Nothing) Then
             J0072.Text = CStr(0)
             If flg = False Then
                 flg = True
@@ -222,7 +222,7 @@ Partial Public Class J07045画
         End If
         '数値チェック(整数)
         J0075.Text = StrConv(J0075.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0075.Text) Then
+        If Not Decimal.TryParse(J0075.Text, Nothing) Then
             J0075.Text = CStr(0)
             If flg = False Then
                 flg = True
@@ -233,7 +233,7 @@ Partial Public Class J07045画
         End If
         '数値チェック(整数)
         J0076.Text = StrConv(J0076.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0076.Text) Then
+        If Not Decimal.TryParse(J0076.Text, Nothing) Then
             J0076.Text = CStr(0)
             If flg = False Then
                 flg = True
@@ -244,7 +244,7 @@ Partial Public Class J07045画
         End If
         '数値チェック(整数)
         J0091.Text = StrConv(J0091.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0091.Text) Then
+        If Not Decimal.TryParse(J0091.Text, Nothing) Then
             J0091.Text = CStr(0)
             If flg = False Then
                 flg = True
@@ -255,7 +255,7 @@ Partial Public Class J07045画
         End If
         '数値チェック(整数)
         J0092.Text = StrConv(J0092.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0092.Text) Then
+        If Not Decimal.TryParse(J0092.Text, Nothing) Then
             J0092.Text = CStr(0)
             If flg = False Then
                 flg = True
@@ -266,7 +266,7 @@ Partial Public Class J07045画
         End If
         '数値チェック(整数)
         J0095.Text = StrConv(J0095.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0095.Text) Then
+        If Not Decimal.TryParse(J0095.Text, Nothing) Then
             J0095.Text = CStr(0)
             If flg = False Then
                 flg = True
@@ -277,7 +277,7 @@ Partial Public Class J07045画
         End If
         '数値チェック(整数)
         J0096.Text = StrConv(J0096.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0096.Text) Then
+        If Not Decimal.TryParse(J0096.Text, Nothing) Then
             J0096.Text = CStr(0)
             If flg = False Then
                 flg = True
@@ -288,7 +288,7 @@ Partial Public Class J07045画
         End If
         '数値チェック(整数)
         J0111.Text = StrConv(J0111.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0111.Text) Then
+        If Not Decimal.TryParse(J0111.Text, Nothing) Then
             J0111.Text = CStr(0)
             If flg = False Then
                 flg = True
@@ -299,7 +299,7 @@ Partial Public Class J07045画
         End If
         '数値チェック(整数)
         J0112.Text = StrConv(J0112.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0112.Text) Then
+        If Not Decimal.TryParse(J0112.Text, Nothing) Then
             J0112.Text = CStr(0)
             If flg = False Then
                 flg = True
@@ -310,7 +310,7 @@ Partial Public Class J07045画
         End If
         '数値チェック(整数)
         J0115.Text = StrConv(J0115.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0115.Text) Then
+        If Not Decimal.TryParse(J0115.Text, Nothing) Then
             J0115.Text = CStr(0)
             If flg = False Then
                 flg = True
@@ -321,7 +321,7 @@ Partial Public Class J07045画
         End If
         '数値チェック(整数)
         J0116.Text = StrConv(J0116.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0116.Text) Then
+        If Not Decimal.TryParse(J0116.Text, Nothing) Then
             J0116.Text = CStr(0)
             If flg = False Then
                 flg = True
@@ -332,7 +332,7 @@ Partial Public Class J07045画
         End If
         '数値チェック(整数)
         J0131.Text = StrConv(J0131.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0131.Text) Then
+        If Not Decimal.TryParse(J0131.Text, Nothing) Then
             J0131.Text = CStr(0)
             If flg = False Then
                 flg = True
@@ -343,7 +343,7 @@ Partial Public Class J07045画
         End If
         '数値チェック(整数)
         J0132.Text = StrConv(J0132.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0132.Text) Then
+        If Not Decimal.TryParse(J0132.Text, Nothing) Then
             J0132.Text = CStr(0)
             If flg = False Then
                 flg = True
@@ -354,7 +354,7 @@ Partial Public Class J07045画
         End If
         '数値チェック(整数)
         J0135.Text = StrConv(J0135.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0135.Text) Then
+        If Not Decimal.TryParse(J0135.Text, Nothing) Then
             J0135.Text = CStr(0)
             If flg = False Then
                 flg = True
@@ -365,7 +365,7 @@ Partial Public Class J07045画
         End If
         '数値チェック(整数)
         J0136.Text = StrConv(J0136.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0136.Text) Then
+        If Not Decimal.TryParse(J0136.Text, Nothing) Then
             J0136.Text = CStr(0)
             If flg = False Then
                 flg = True
@@ -376,7 +376,7 @@ Partial Public Class J07045画
         End If
         '数値チェック(整数)
         J0137.Text = StrConv(J0137.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0137.Text) Then
+        If Not Decimal.TryParse(J0137.Text, Nothing) Then
             J0137.Text = CStr(0)
             If flg = False Then
                 flg = True
@@ -387,7 +387,7 @@ Partial Public Class J07045画
         End If
         '数値チェック(整数)
         J0141.Text = StrConv(J0141.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0141.Text) Then
+        If Not Decimal.TryParse(J0141.Text, Nothing) Then
             J0141.Text = CStr(0)
             If flg = False Then
                 flg = True
@@ -398,7 +398,7 @@ Partial Public Class J07045画
         End If
         '数値チェック(整数)
         J0142.Text = StrConv(J0142.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0142.Text) Then
+        If Not Decimal.TryParse(J0142.Text, Nothing) Then
             J0142.Text = CStr(0)
             If flg = False Then
                 flg = True
@@ -409,7 +409,7 @@ Partial Public Class J07045画
         End If
         '数値チェック(整数)
         J0145.Text = StrConv(J0145.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0145.Text) Then
+        If Not Decimal.TryParse(J0145.Text, Nothing) Then
             J0145.Text = CStr(0)
             If flg = False Then
                 flg = True
@@ -420,7 +420,7 @@ Partial Public Class J07045画
         End If
         '数値チェック(整数)
         J0146.Text = StrConv(J0146.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0146.Text) Then
+        If Not Decimal.TryParse(J0146.Text, Nothing) Then
             J0146.Text = CStr(0)
             If flg = False Then
                 flg = True
@@ -431,7 +431,7 @@ Partial Public Class J07045画
         End If
         '数値チェック(整数)
         J0147.Text = StrConv(J0147.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0147.Text) Then
+        If Not Decimal.TryParse(J0147.Text, Nothing) Then
             J0147.Text = CStr(0)
             If flg = False Then
                 flg = True
@@ -442,7 +442,7 @@ Partial Public Class J07045画
         End If
         '数値チェック(整数)
         J0161.Text = StrConv(J0161.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0161.Text) Then
+        If Not Decimal.TryParse(J0161.Text, Nothing) Then
             J0161.Text = CStr(0)
             If flg = False Then
                 flg = True
@@ -453,7 +453,7 @@ Partial Public Class J07045画
         End If
         '数値チェック(整数)
         J0162.Text = StrConv(J0162.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0162.Text) Then
+        If Not Decimal.TryParse(J0162.Text, Nothing) Then
             J0162.Text = CStr(0)
             If flg = False Then
                 flg = True
@@ -464,7 +464,7 @@ Partial Public Class J07045画
         End If
         '数値チェック(整数)
         J0165.Text = StrConv(J0165.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0165.Text) Then
+        If Not Decimal.TryParse(J0165.Text, Nothing) Then
             J0165.Text = CStr(0)
             If flg = False Then
                 flg = True
@@ -475,7 +475,7 @@ Partial Public Class J07045画
         End If
         '数値チェック(整数)
         J0166.Text = StrConv(J0166.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0166.Text) Then
+        If Not Decimal.TryParse(J0166.Text, Nothing) Then
             J0166.Text = CStr(0)
             If flg = False Then
                 flg = True
@@ -486,7 +486,7 @@ Partial Public Class J07045画
         End If
         '数値チェック(整数)
         J0167.Text = StrConv(J0167.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0167.Text) Then
+        If Not Decimal.TryParse(J0167.Text, Nothing) Then
             J0167.Text = CStr(0)
             If flg = False Then
                 flg = True
@@ -497,7 +497,7 @@ Partial Public Class J07045画
         End If
         '数値チェック(整数)
         J0171.Text = StrConv(J0171.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0171.Text) Then
+        If Not Decimal.TryParse(J0171.Text, Nothing) Then
             J0171.Text = CStr(0)
             If flg = False Then
                 flg = True
@@ -508,7 +508,7 @@ Partial Public Class J07045画
         End If
         '数値チェック(整数)
         J0172.Text = StrConv(J0172.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0172.Text) Then
+        If Not Decimal.TryParse(J0172.Text, Nothing) Then
             J0172.Text = CStr(0)
             If flg = False Then
                 flg = True
@@ -519,7 +519,7 @@ Partial Public Class J07045画
         End If
         '数値チェック(整数)
         J0175.Text = StrConv(J0175.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0175.Text) Then
+        If Not Decimal.TryParse(J0175.Text, Nothing) Then
             J0175.Text = CStr(0)
             If flg = False Then
                 flg = True
@@ -530,7 +530,7 @@ Partial Public Class J07045画
         End If
         '数値チェック(整数)
         J0176.Text = StrConv(J0176.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0176.Text) Then
+        If Not Decimal.TryParse(J0176.Text, Nothing) Then
             J0176.Text = CStr(0)
             If flg = False Then
                 flg = True
@@ -541,7 +541,7 @@ Partial Public Class J07045画
         End If
         '数値チェック(整数)
         J0177.Text = StrConv(J0177.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0177.Text) Then
+        If Not Decimal.TryParse(J0177.Text, Nothing) Then
             J0177.Text = CStr(0)
             If flg = False Then
                 flg = True

@@ -24,15 +24,15 @@ Partial Public Class J07046F画
         ' at the end relies on that.
         Dim errText As WebControls.TextBox = Nothing
 
-        ' The conversion runs before IsNumeric so that full-width digits, commas, signs and points
+        ' The conversion runs before Decimal.TryParse so that full-width digits, commas, signs and points
         ' typed through an input method are accepted. For example, "１，２３４" becomes "1,234" and
         ' then passes.
         J001101.Text = StrConv(J001101.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001101.Text) Then
-            ' Anything IsNumeric rejects ends up here, including an empty or all-blank box. A
+        If Not Decimal.TryParse(J001101.Text, Nothing) Then
+            ' Anything Decimal.TryParse rejects ends up here, including an empty or all-blank box. A
             ' field the user left empty is therefore rewritten to "0" and still counts as an
-            ' error. The Integer 0 is stored as the text "0". That text passes IsNumeric on the
+            ' error. The Integer 0 is stored as the text "0". That text passes Decimal.TryParse on the
             ' next check, so a repeated check reports only fields the user has changed again.
             J001101.Text = 0
             '最初のエラーフィールドの場合
@@ -52,7 +52,7 @@ Partial Public Class J07046F画
             ' trailing 0 placeholder makes zero show as "0". There is no decimal point in the
             ' pattern, so fractions are rounded away from zero: 1234.5 becomes "1,235" and 0.4
             ' becomes "0". A minus sign is kept, so -1500 becomes "-1,500". The grouped result
-            ' must still pass IsNumeric and Decimal.Parse in the same culture, because the next
+            ' must still pass Decimal.TryParse and Decimal.Parse in the same culture, because the next
             ' check reads this text back in. Any change to the pattern has to keep that round trip
             ' working.
             J001101.Text = String.Format("{0:###,###,###,##0}", CDec(J001101.Text))
@@ -62,7 +62,7 @@ Partial Public Class J07046F画
         ' place in the check order. Otherwise it is neither normalised nor able to take focus.
         J001201.Text = StrConv(J001201.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001201.Text) Then
+        If Not Decimal.TryParse(J001201.Text, Nothing) Then
             J001201.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -74,7 +74,7 @@ Partial Public Class J07046F画
         End If
         J001401.Text = StrConv(J001401.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001401.Text) Then
+        If Not Decimal.TryParse(J001401.Text, Nothing) Then
             J001401.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -86,7 +86,7 @@ Partial Public Class J07046F画
         End If
         J001501.Text = StrConv(J001501.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001501.Text) Then
+        If Not Decimal.TryParse(J001501.Text, Nothing) Then
             J001501.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -98,7 +98,7 @@ Partial Public Class J07046F画
         End If
         J001601.Text = StrConv(J001601.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001601.Text) Then
+        If Not Decimal.TryParse(J001601.Text, Nothing) Then
             J001601.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -114,7 +114,7 @@ Partial Public Class J07046F画
         ' place changes which field receives focus when more than one is wrong.
         J001102.Text = StrConv(J001102.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001102.Text) Then
+        If Not Decimal.TryParse(J001102.Text, Nothing) Then
             J001102.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -126,7 +126,7 @@ Partial Public Class J07046F画
         End If
         J001202.Text = StrConv(J001202.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001202.Text) Then
+        If Not Decimal.TryParse(J001202.Text, Nothing) Then
             J001202.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -138,7 +138,7 @@ Partial Public Class J07046F画
         End If
         J001402.Text = StrConv(J001402.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001402.Text) Then
+        If Not Decimal.TryParse(J001402.Text, Nothing) Then
             J001402.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -150,7 +150,7 @@ Partial Public Class J07046F画
         End If
         J001502.Text = StrConv(J001502.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001502.Text) Then
+        If Not Decimal.TryParse(J001502.Text, Nothing) Then
             J001502.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -162,7 +162,7 @@ Partial Public Class J07046F画
         End If
         J001602.Text = StrConv(J001602.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001602.Text) Then
+        If Not Decimal.TryParse(J001602.Text, Nothing) Then
             J001602.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -175,7 +175,7 @@ Partial Public Class J07046F画
 
         J001103.Text = StrConv(J001103.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001103.Text) Then
+        If Not Decimal.TryParse(J001103.Text, Nothing) Then
             J001103.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -187,7 +187,7 @@ Partial Public Class J07046F画
         End If
         J001203.Text = StrConv(J001203.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001203.Text) Then
+        If Not Decimal.TryParse(J001203.Text, Nothing) Then
             J001203.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -199,7 +199,7 @@ Partial Public Class J07046F画
         End If
         J001403.Text = StrConv(J001403.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001403.Text) Then
+        If Not Decimal.TryParse(J001403.Text, Nothing) Then
             J001403.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -211,7 +211,7 @@ Partial Public Class J07046F画
         End If
         J001503.Text = StrConv(J001503.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001503.Text) Then
+        If Not Decimal.TryParse(J001503.Text, Nothing) Then
             J001503.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -223,7 +223,7 @@ Partial Public Class J07046F画
         End If
         J001603.Text = StrConv(J001603.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001603.Text) Then
+        If Not Decimal.TryParse(J001603.Text, Nothing) Then
             J001603.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -236,7 +236,7 @@ Partial Public Class J07046F画
 
         J001104.Text = StrConv(J001104.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001104.Text) Then
+        If Not Decimal.TryParse(J001104.Text, Nothing) Then
             J001104.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -248,7 +248,7 @@ Partial Public Class J07046F画
         End If
         J001204.Text = StrConv(J001204.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001204.Text) Then
+        If Not Decimal.TryParse(J001204.Text, Nothing) Then
             J001204.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -260,7 +260,7 @@ Partial Public Class J07046F画
         End If
         J001404.Text = StrConv(J001404.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001404.Text) Then
+        If Not Decimal.TryParse(J001404.Text, Nothing) Then
             J001404.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -272,7 +272,7 @@ Partial Public Class J07046F画
         End If
         J001504.Text = StrConv(J001504.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001504.Text) Then
+        If Not Decimal.TryParse(J001504.Text, Nothing) Then
             J001504.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -284,7 +284,7 @@ Partial Public Class J07046F画
         End If
         J001604.Text = StrConv(J001604.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001604.Text) Then
+        If Not Decimal.TryParse(J001604.Text, Nothing) Then
             J001604.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -297,7 +297,7 @@ Partial Public Class J07046F画
 
         J001105.Text = StrConv(J001105.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001105.Text) Then
+        If Not Decimal.TryParse(J001105.Text, Nothing) Then
             J001105.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -309,7 +309,7 @@ Partial Public Class J07046F画
         End If
         J001205.Text = StrConv(J001205.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001205.Text) Then
+        If Not Decimal.TryParse(J001205.Text, Nothing) Then
             J001205.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -321,7 +321,7 @@ Partial Public Class J07046F画
         End If
         J001405.Text = StrConv(J001405.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001405.Text) Then
+        If Not Decimal.TryParse(J001405.Text, Nothing) Then
             J001405.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -333,7 +333,7 @@ Partial Public Class J07046F画
         End If
         J001505.Text = StrConv(J001505.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001505.Text) Then
+        If Not Decimal.TryParse(J001505.Text, Nothing) Then
             J001505.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -345,7 +345,7 @@ Partial Public Class J07046F画
         End If
         J001605.Text = StrConv(J001605.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001605.Text) Then
+        If Not Decimal.TryParse(J001605.Text, Nothing) Then
             J001605.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -358,7 +358,7 @@ Partial Public Class J07046F画
 
         J001106.Text = StrConv(J001106.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001106.Text) Then
+        If Not Decimal.TryParse(J001106.Text, Nothing) Then
             J001106.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -370,7 +370,7 @@ Partial Public Class J07046F画
         End If
         J001206.Text = StrConv(J001206.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001206.Text) Then
+        If Not Decimal.TryParse(J001206.Text, Nothing) Then
             J001206.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -382,7 +382,7 @@ Partial Public Class J07046F画
         End If
         J001406.Text = StrConv(J001406.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001406.Text) Then
+        If Not Decimal.TryParse(J001406.Text, Nothing) Then
             J001406.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -394,7 +394,7 @@ Partial Public Class J07046F画
         End If
         J001506.Text = StrConv(J001506.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001506.Text) Then
+        If Not Decimal.TryParse(J001506.Text, Nothing) Then
             J001506.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -406,7 +406,7 @@ Partial Public Class J07046F画
         End If
         J001606.Text = StrConv(J001606.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001606.Text) Then
+        If Not Decimal.TryParse(J001606.Text, Nothing) Then
             J001606.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -419,7 +419,7 @@ Partial Public Class J07046F画
 
         J001107.Text = StrConv(J001107.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001107.Text) Then
+        If Not Decimal.TryParse(J001107.Text, Nothing) Then
             J001107.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -431,7 +431,7 @@ Partial Public Class J07046F画
         End If
         J001207.Text = StrConv(J001207.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001207.Text) Then
+        If Not Decimal.TryParse(J001207.Text, Nothing) Then
             J001207.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -443,7 +443,7 @@ Partial Public Class J07046F画
         End If
         J001407.Text = StrConv(J001407.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001407.Text) Then
+        If Not Decimal.TryParse(J001407.Text, Nothing) Then
             J001407.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -455,7 +455,7 @@ Partial Public Class J07046F画
         End If
         J001507.Text = StrConv(J001507.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001507.Text) Then
+        If Not Decimal.TryParse(J001507.Text, Nothing) Then
             J001507.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -467,7 +467,7 @@ Partial Public Class J07046F画
         End If
         J001607.Text = StrConv(J001607.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001607.Text) Then
+        If Not Decimal.TryParse(J001607.Text, Nothing) Then
             J001607.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -480,7 +480,7 @@ Partial Public Class J07046F画
 
         J001108.Text = StrConv(J001108.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001108.Text) Then
+        If Not Decimal.TryParse(J001108.Text, Nothing) Then
             J001108.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -492,7 +492,7 @@ Partial Public Class J07046F画
         End If
         J001208.Text = StrConv(J001208.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001208.Text) Then
+        If Not Decimal.TryParse(J001208.Text, Nothing) Then
             J001208.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -504,7 +504,7 @@ Partial Public Class J07046F画
         End If
         J001408.Text = StrConv(J001408.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001408.Text) Then
+        If Not Decimal.TryParse(J001408.Text, Nothing) Then
             J001408.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -516,7 +516,7 @@ Partial Public Class J07046F画
         End If
         J001508.Text = StrConv(J001508.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001508.Text) Then
+        If Not Decimal.TryParse(J001508.Text, Nothing) Then
             J001508.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -528,7 +528,7 @@ Partial Public Class J07046F画
         End If
         J001608.Text = StrConv(J001608.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001608.Text) Then
+        If Not Decimal.TryParse(J001608.Text, Nothing) Then
             J001608.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -541,7 +541,7 @@ Partial Public Class J07046F画
 
         J001109.Text = StrConv(J001109.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001109.Text) Then
+        If Not Decimal.TryParse(J001109.Text, Nothing) Then
             J001109.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -553,7 +553,7 @@ Partial Public Class J07046F画
         End If
         J001209.Text = StrConv(J001209.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001209.Text) Then
+        If Not Decimal.TryParse(J001209.Text, Nothing) Then
             J001209.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -565,7 +565,7 @@ Partial Public Class J07046F画
         End If
         J001409.Text = StrConv(J001409.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001409.Text) Then
+        If Not Decimal.TryParse(J001409.Text, Nothing) Then
             J001409.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -577,7 +577,7 @@ Partial Public Class J07046F画
         End If
         J001509.Text = StrConv(J001509.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001509.Text) Then
+        If Not Decimal.TryParse(J001509.Text, Nothing) Then
             J001509.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -589,7 +589,7 @@ Partial Public Class J07046F画
         End If
         J001609.Text = StrConv(J001609.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001609.Text) Then
+        If Not Decimal.TryParse(J001609.Text, Nothing) Then
             J001609.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -602,7 +602,7 @@ Partial Public Class J07046F画
 
         J001110.Text = StrConv(J001110.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001110.Text) Then
+        If Not Decimal.TryParse(J001110.Text, Nothing) Then
             J001110.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -614,7 +614,7 @@ Partial Public Class J07046F画
         End If
         J001210.Text = StrConv(J001210.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001210.Text) Then
+        If Not Decimal.TryParse(J001210.Text, Nothing) Then
             J001210.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -626,7 +626,7 @@ Partial Public Class J07046F画
         End If
         J001410.Text = StrConv(J001410.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001410.Text) Then
+        If Not Decimal.TryParse(J001410.Text, Nothing) Then
             J001410.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -638,7 +638,7 @@ Partial Public Class J07046F画
         End If
         J001510.Text = StrConv(J001510.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001510.Text) Then
+        If Not Decimal.TryParse(J001510.Text, Nothing) Then
             J001510.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -650,7 +650,7 @@ Partial Public Class J07046F画
         End If
         J001610.Text = StrConv(J001610.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001610.Text) Then
+        If Not Decimal.TryParse(J001610.Text, Nothing) Then
             J001610.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -663,7 +663,7 @@ Partial Public Class J07046F画
 
         J001111.Text = StrConv(J001111.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001111.Text) Then
+        If Not Decimal.TryParse(J001111.Text, Nothing) Then
             J001111.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -675,7 +675,7 @@ Partial Public Class J07046F画
         End If
         J001211.Text = StrConv(J001211.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001211.Text) Then
+        If Not Decimal.TryParse(J001211.Text, Nothing) Then
             J001211.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -687,7 +687,7 @@ Partial Public Class J07046F画
         End If
         J001411.Text = StrConv(J001411.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001411.Text) Then
+        If Not Decimal.TryParse(J001411.Text, Nothing) Then
             J001411.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -699,7 +699,7 @@ Partial Public Class J07046F画
         End If
         J001511.Text = StrConv(J001511.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001511.Text) Then
+        If Not Decimal.TryParse(J001511.Text, Nothing) Then
             J001511.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -711,7 +711,7 @@ Partial Public Class J07046F画
         End If
         J001611.Text = StrConv(J001611.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001611.Text) Then
+        If Not Decimal.TryParse(J001611.Text, Nothing) Then
             J001611.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -724,7 +724,7 @@ Partial Public Class J07046F画
 
         J001112.Text = StrConv(J001112.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001112.Text) Then
+        If Not Decimal.TryParse(J001112.Text, Nothing) Then
             J001112.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -736,7 +736,7 @@ Partial Public Class J07046F画
         End If
         J001212.Text = StrConv(J001212.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001212.Text) Then
+        If Not Decimal.TryParse(J001212.Text, Nothing) Then
             J001212.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -748,7 +748,7 @@ Partial Public Class J07046F画
         End If
         J001412.Text = StrConv(J001412.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001412.Text) Then
+        If Not Decimal.TryParse(J001412.Text, Nothing) Then
             J001412.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -760,7 +760,7 @@ Partial Public Class J07046F画
         End If
         J001512.Text = StrConv(J001512.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001512.Text) Then
+        If Not Decimal.TryParse(J001512.Text, Nothing) Then
             J001512.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -772,7 +772,7 @@ Partial Public Class J07046F画
         End If
         J001612.Text = StrConv(J001612.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001612.Text) Then
+        If Not Decimal.TryParse(J001612.Text, Nothing) Then
             J001612.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -785,7 +785,7 @@ Partial Public Class J07046F画
 
         J001113.Text = StrConv(J001113.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001113.Text) Then
+        If Not Decimal.TryParse(J001113.Text, Nothing) Then
             J001113.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -797,7 +797,7 @@ Partial Public Class J07046F画
         End If
         J001213.Text = StrConv(J001213.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001213.Text) Then
+        If Not Decimal.TryParse(J001213.Text, Nothing) Then
             J001213.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -809,7 +809,7 @@ Partial Public Class J07046F画
         End If
         J001413.Text = StrConv(J001413.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001413.Text) Then
+        If Not Decimal.TryParse(J001413.Text, Nothing) Then
             J001413.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -821,7 +821,7 @@ Partial Public Class J07046F画
         End If
         J001513.Text = StrConv(J001513.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001513.Text) Then
+        If Not Decimal.TryParse(J001513.Text, Nothing) Then
             J001513.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -833,7 +833,7 @@ Partial Public Class J07046F画
         End If
         J001613.Text = StrConv(J001613.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001613.Text) Then
+        If Not Decimal.TryParse(J001613.Text, Nothing) Then
             J001613.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -846,7 +846,7 @@ Partial Public Class J07046F画
 
         J001114.Text = StrConv(J001114.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001114.Text) Then
+        If Not Decimal.TryParse(J001114.Text, Nothing) Then
             J001114.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -858,7 +858,7 @@ Partial Public Class J07046F画
         End If
         J001214.Text = StrConv(J001214.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001214.Text) Then
+        If Not Decimal.TryParse(J001214.Text, Nothing) Then
             J001214.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -870,7 +870,7 @@ Partial Public Class J07046F画
         End If
         J001414.Text = StrConv(J001414.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001414.Text) Then
+        If Not Decimal.TryParse(J001414.Text, Nothing) Then
             J001414.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -882,7 +882,7 @@ Partial Public Class J07046F画
         End If
         J001514.Text = StrConv(J001514.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001514.Text) Then
+        If Not Decimal.TryParse(J001514.Text, Nothing) Then
             J001514.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -894,7 +894,7 @@ Partial Public Class J07046F画
         End If
         J001614.Text = StrConv(J001614.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001614.Text) Then
+        If Not Decimal.TryParse(J001614.Text, Nothing) Then
             J001614.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -907,7 +907,7 @@ Partial Public Class J07046F画
 
         J001115.Text = StrConv(J001115.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001115.Text) Then
+        If Not Decimal.TryParse(J001115.Text, Nothing) Then
             J001115.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -919,7 +919,7 @@ Partial Public Class J07046F画
         End If
         J001215.Text = StrConv(J001215.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001215.Text) Then
+        If Not Decimal.TryParse(J001215.Text, Nothing) Then
             J001215.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -931,7 +931,7 @@ Partial Public Class J07046F画
         End If
         J001415.Text = StrConv(J001415.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001415.Text) Then
+        If Not Decimal.TryParse(J001415.Text, Nothing) Then
             J001415.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -943,7 +943,7 @@ Partial Public Class J07046F画
         End If
         J001515.Text = StrConv(J001515.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001515.Text) Then
+        If Not Decimal.TryParse(J001515.Text, Nothing) Then
             J001515.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -955,7 +955,7 @@ Partial Public Class J07046F画
         End If
         J001615.Text = StrConv(J001615.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001615.Text) Then
+        If Not Decimal.TryParse(J001615.Text, Nothing) Then
             J001615.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -969,7 +969,7 @@ Partial Public Class J07046F画
 
         J001116.Text = StrConv(J001116.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001116.Text) Then
+        If Not Decimal.TryParse(J001116.Text, Nothing) Then
             J001116.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -981,7 +981,7 @@ Partial Public Class J07046F画
         End If
         J001216.Text = StrConv(J001216.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001216.Text) Then
+        If Not Decimal.TryParse(J001216.Text, Nothing) Then
             J001216.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -993,7 +993,7 @@ Partial Public Class J07046F画
         End If
         J001416.Text = StrConv(J001416.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001416.Text) Then
+        If Not Decimal.TryParse(J001416.Text, Nothing) Then
             J001416.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1005,7 +1005,7 @@ Partial Public Class J07046F画
         End If
         J001516.Text = StrConv(J001516.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001516.Text) Then
+        If Not Decimal.TryParse(J001516.Text, Nothing) Then
             J001516.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1017,7 +1017,7 @@ Partial Public Class J07046F画
         End If
         J001616.Text = StrConv(J001616.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001616.Text) Then
+        If Not Decimal.TryParse(J001616.Text, Nothing) Then
             J001616.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1030,7 +1030,7 @@ Partial Public Class J07046F画
 
         J001117.Text = StrConv(J001117.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001117.Text) Then
+        If Not Decimal.TryParse(J001117.Text, Nothing) Then
             J001117.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1042,7 +1042,7 @@ Partial Public Class J07046F画
         End If
         J001217.Text = StrConv(J001217.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001217.Text) Then
+        If Not Decimal.TryParse(J001217.Text, Nothing) Then
             J001217.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1054,7 +1054,7 @@ Partial Public Class J07046F画
         End If
         J001417.Text = StrConv(J001417.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001417.Text) Then
+        If Not Decimal.TryParse(J001417.Text, Nothing) Then
             J001417.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1066,7 +1066,7 @@ Partial Public Class J07046F画
         End If
         J001517.Text = StrConv(J001517.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001517.Text) Then
+        If Not Decimal.TryParse(J001517.Text, Nothing) Then
             J001517.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1078,7 +1078,7 @@ Partial Public Class J07046F画
         End If
         J001617.Text = StrConv(J001617.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001617.Text) Then
+        If Not Decimal.TryParse(J001617.Text, Nothing) Then
             J001617.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1091,7 +1091,7 @@ Partial Public Class J07046F画
 
         J001118.Text = StrConv(J001118.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001118.Text) Then
+        If Not Decimal.TryParse(J001118.Text, Nothing) Then
             J001118.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1103,7 +1103,7 @@ Partial Public Class J07046F画
         End If
         J001218.Text = StrConv(J001218.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001218.Text) Then
+        If Not Decimal.TryParse(J001218.Text, Nothing) Then
             J001218.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1115,7 +1115,7 @@ Partial Public Class J07046F画
         End If
         J001418.Text = StrConv(J001418.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001418.Text) Then
+        If Not Decimal.TryParse(J001418.Text, Nothing) Then
             J001418.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1127,7 +1127,7 @@ Partial Public Class J07046F画
         End If
         J001518.Text = StrConv(J001518.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001518.Text) Then
+        If Not Decimal.TryParse(J001518.Text, Nothing) Then
             J001518.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1139,7 +1139,7 @@ Partial Public Class J07046F画
         End If
         J001618.Text = StrConv(J001618.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001618.Text) Then
+        If Not Decimal.TryParse(J001618.Text, Nothing) Then
             J001618.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1154,7 +1154,7 @@ Partial Public Class J07046F画
         ' has only four fields.
         J001119.Text = StrConv(J001119.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001119.Text) Then
+        If Not Decimal.TryParse(J001119.Text, Nothing) Then
             J001119.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1166,7 +1166,7 @@ Partial Public Class J07046F画
         End If
         J001219.Text = StrConv(J001219.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001219.Text) Then
+        If Not Decimal.TryParse(J001219.Text, Nothing) Then
             J001219.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1178,7 +1178,7 @@ Partial Public Class J07046F画
         End If
         J001419.Text = StrConv(J001419.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001419.Text) Then
+        If Not Decimal.TryParse(J001419.Text, Nothing) Then
             J001419.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1190,7 +1190,7 @@ Partial Public Class J07046F画
         End If
         J001519.Text = StrConv(J001519.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001519.Text) Then
+        If Not Decimal.TryParse(J001519.Text, Nothing) Then
             J001519.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1203,7 +1203,7 @@ Partial Public Class J07046F画
 
         J001120.Text = StrConv(J001120.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001120.Text) Then
+        If Not Decimal.TryParse(J001120.Text, Nothing) Then
             J001120.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1215,7 +1215,7 @@ Partial Public Class J07046F画
         End If
         J001220.Text = StrConv(J001220.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001220.Text) Then
+        If Not Decimal.TryParse(J001220.Text, Nothing) Then
             J001220.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1227,7 +1227,7 @@ Partial Public Class J07046F画
         End If
         J001420.Text = StrConv(J001420.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001420.Text) Then
+        If Not Decimal.TryParse(J001420.Text, Nothing) Then
             J001420.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1239,7 +1239,7 @@ Partial Public Class J07046F画
         End If
         J001520.Text = StrConv(J001520.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001520.Text) Then
+        If Not Decimal.TryParse(J001520.Text, Nothing) Then
             J001520.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1252,7 +1252,7 @@ Partial Public Class J07046F画
 
         J001121.Text = StrConv(J001121.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001121.Text) Then
+        If Not Decimal.TryParse(J001121.Text, Nothing) Then
             J001121.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1264,7 +1264,7 @@ Partial Public Class J07046F画
         End If
         J001221.Text = StrConv(J001221.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001221.Text) Then
+        If Not Decimal.TryParse(J001221.Text, Nothing) Then
             J001221.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1276,7 +1276,7 @@ Partial Public Class J07046F画
         End If
         J001421.Text = StrConv(J001421.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001421.Text) Then
+        If Not Decimal.TryParse(J001421.Text, Nothing) Then
             J001421.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1288,7 +1288,7 @@ Partial Public Class J07046F画
         End If
         J001521.Text = StrConv(J001521.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001521.Text) Then
+        If Not Decimal.TryParse(J001521.Text, Nothing) Then
             J001521.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1301,7 +1301,7 @@ Partial Public Class J07046F画
 
         J001122.Text = StrConv(J001122.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001122.Text) Then
+        If Not Decimal.TryParse(J001122.Text, Nothing) Then
             J001122.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1313,7 +1313,7 @@ Partial Public Class J07046F画
         End If
         J001222.Text = StrConv(J001222.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001222.Text) Then
+        If Not Decimal.TryParse(J001222.Text, Nothing) Then
             J001222.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1325,7 +1325,7 @@ Partial Public Class J07046F画
         End If
         J001422.Text = StrConv(J001422.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001422.Text) Then
+        If Not Decimal.TryParse(J001422.Text, Nothing) Then
             J001422.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1337,7 +1337,7 @@ Partial Public Class J07046F画
         End If
         J001522.Text = StrConv(J001522.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001522.Text) Then
+        If Not Decimal.TryParse(J001522.Text, Nothing) Then
             J001522.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1350,7 +1350,7 @@ Partial Public Class J07046F画
 
         J001123.Text = StrConv(J001123.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001123.Text) Then
+        If Not Decimal.TryParse(J001123.Text, Nothing) Then
             J001123.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1362,7 +1362,7 @@ Partial Public Class J07046F画
         End If
         J001223.Text = StrConv(J001223.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001223.Text) Then
+        If Not Decimal.TryParse(J001223.Text, Nothing) Then
             J001223.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1374,7 +1374,7 @@ Partial Public Class J07046F画
         End If
         J001423.Text = StrConv(J001423.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001423.Text) Then
+        If Not Decimal.TryParse(J001423.Text, Nothing) Then
             J001423.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1386,7 +1386,7 @@ Partial Public Class J07046F画
         End If
         J001523.Text = StrConv(J001523.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001523.Text) Then
+        If Not Decimal.TryParse(J001523.Text, Nothing) Then
             J001523.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1399,7 +1399,7 @@ Partial Public Class J07046F画
 
         J001124.Text = StrConv(J001124.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001124.Text) Then
+        If Not Decimal.TryParse(J001124.Text, Nothing) Then
             J001124.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1411,7 +1411,7 @@ Partial Public Class J07046F画
         End If
         J001224.Text = StrConv(J001224.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001224.Text) Then
+        If Not Decimal.TryParse(J001224.Text, Nothing) Then
             J001224.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1423,7 +1423,7 @@ Partial Public Class J07046F画
         End If
         J001424.Text = StrConv(J001424.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001424.Text) Then
+        If Not Decimal.TryParse(J001424.Text, Nothing) Then
             J001424.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1435,7 +1435,7 @@ Partial Public Class J07046F画
         End If
         J001524.Text = StrConv(J001524.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001524.Text) Then
+        If Not Decimal.TryParse(J001524.Text, Nothing) Then
             J001524.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1448,7 +1448,7 @@ Partial Public Class J07046F画
 
         J001125.Text = StrConv(J001125.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001125.Text) Then
+        If Not Decimal.TryParse(J001125.Text, Nothing) Then
             J001125.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1460,7 +1460,7 @@ Partial Public Class J07046F画
         End If
         J001225.Text = StrConv(J001225.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001225.Text) Then
+        If Not Decimal.TryParse(J001225.Text, Nothing) Then
             J001225.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1472,7 +1472,7 @@ Partial Public Class J07046F画
         End If
         J001425.Text = StrConv(J001425.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001425.Text) Then
+        If Not Decimal.TryParse(J001425.Text, Nothing) Then
             J001425.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1484,7 +1484,7 @@ Partial Public Class J07046F画
         End If
         J001525.Text = StrConv(J001525.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001525.Text) Then
+        If Not Decimal.TryParse(J001525.Text, Nothing) Then
             J001525.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1497,7 +1497,7 @@ Partial Public Class J07046F画
 
         J001126.Text = StrConv(J001126.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001126.Text) Then
+        If Not Decimal.TryParse(J001126.Text, Nothing) Then
             J001126.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1509,7 +1509,7 @@ Partial Public Class J07046F画
         End If
         J001226.Text = StrConv(J001226.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001226.Text) Then
+        If Not Decimal.TryParse(J001226.Text, Nothing) Then
             J001226.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1521,7 +1521,7 @@ Partial Public Class J07046F画
         End If
         J001426.Text = StrConv(J001426.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001426.Text) Then
+        If Not Decimal.TryParse(J001426.Text, Nothing) Then
             J001426.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1533,7 +1533,7 @@ Partial Public Class J07046F画
         End If
         J001526.Text = StrConv(J001526.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001526.Text) Then
+        If Not Decimal.TryParse(J001526.Text, Nothing) Then
             J001526.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1546,7 +1546,7 @@ Partial Public Class J07046F画
 
         J001127.Text = StrConv(J001127.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001127.Text) Then
+        If Not Decimal.TryParse(J001127.Text, Nothing) Then
             J001127.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1558,7 +1558,7 @@ Partial Public Class J07046F画
         End If
         J001227.Text = StrConv(J001227.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001227.Text) Then
+        If Not Decimal.TryParse(J001227.Text, Nothing) Then
             J001227.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1570,7 +1570,7 @@ Partial Public Class J07046F画
         End If
         J001427.Text = StrConv(J001427.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001427.Text) Then
+        If Not Decimal.TryParse(J001427.Text, Nothing) Then
             J001427.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1582,7 +1582,7 @@ Partial Public Class J07046F画
         End If
         J001527.Text = StrConv(J001527.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001527.Text) Then
+        If Not Decimal.TryParse(J001527.Text, Nothing) Then
             J001527.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1595,7 +1595,7 @@ Partial Public Class J07046F画
 
         J001128.Text = StrConv(J001128.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001128.Text) Then
+        If Not Decimal.TryParse(J001128.Text, Nothing) Then
             J001128.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1607,7 +1607,7 @@ Partial Public Class J07046F画
         End If
         J001228.Text = StrConv(J001228.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001228.Text) Then
+        If Not Decimal.TryParse(J001228.Text, Nothing) Then
             J001228.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1619,7 +1619,7 @@ Partial Public Class J07046F画
         End If
         J001428.Text = StrConv(J001428.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001428.Text) Then
+        If Not Decimal.TryParse(J001428.Text, Nothing) Then
             J001428.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1631,7 +1631,7 @@ Partial Public Class J07046F画
         End If
         J001528.Text = StrConv(J001528.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001528.Text) Then
+        If Not Decimal.TryParse(J001528.Text, Nothing) Then
             J001528.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1644,7 +1644,7 @@ Partial Public Class J07046F画
 
         J001129.Text = StrConv(J001129.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001129.Text) Then
+        If Not Decimal.TryParse(J001129.Text, Nothing) Then
             J001129.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1656,7 +1656,7 @@ Partial Public Class J07046F画
         End If
         J001229.Text = StrConv(J001229.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001229.Text) Then
+        If Not Decimal.TryParse(J001229.Text, Nothing) Then
             J001229.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1668,7 +1668,7 @@ Partial Public Class J07046F画
         End If
         J001429.Text = StrConv(J001429.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001429.Text) Then
+        If Not Decimal.TryParse(J001429.Text, Nothing) Then
             J001429.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1680,7 +1680,7 @@ Partial Public Class J07046F画
         End If
         J001529.Text = StrConv(J001529.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001529.Text) Then
+        If Not Decimal.TryParse(J001529.Text, Nothing) Then
             J001529.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1693,7 +1693,7 @@ Partial Public Class J07046F画
 
         J001130.Text = StrConv(J001130.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001130.Text) Then
+        If Not Decimal.TryParse(J001130.Text, Nothing) Then
             J001130.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1705,7 +1705,7 @@ Partial Public Class J07046F画
         End If
         J001230.Text = StrConv(J001230.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001230.Text) Then
+        If Not Decimal.TryParse(J001230.Text, Nothing) Then
             J001230.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1717,7 +1717,7 @@ Partial Public Class J07046F画
         End If
         J001430.Text = StrConv(J001430.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001430.Text) Then
+        If Not Decimal.TryParse(J001430.Text, Nothing) Then
             J001430.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1729,7 +1729,7 @@ Partial Public Class J07046F画
         End If
         J001530.Text = StrConv(J001530.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001530.Text) Then
+        If Not Decimal.TryParse(J001530.Text, Nothing) Then
             J001530.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1742,7 +1742,7 @@ Partial Public Class J07046F画
 
         J001131.Text = StrConv(J001131.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001131.Text) Then
+        If Not Decimal.TryParse(J001131.Text, Nothing) Then
             J001131.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1754,7 +1754,7 @@ Partial Public Class J07046F画
         End If
         J001231.Text = StrConv(J001231.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001231.Text) Then
+        If Not Decimal.TryParse(J001231.Text, Nothing) Then
             J001231.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1766,7 +1766,7 @@ Partial Public Class J07046F画
         End If
         J001431.Text = StrConv(J001431.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001431.Text) Then
+        If Not Decimal.TryParse(J001431.Text, Nothing) Then
             J001431.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1778,7 +1778,7 @@ Partial Public Class J07046F画
         End If
         J001531.Text = StrConv(J001531.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001531.Text) Then
+        If Not Decimal.TryParse(J001531.Text, Nothing) Then
             J001531.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1791,7 +1791,7 @@ Partial Public Class J07046F画
 
         J001132.Text = StrConv(J001132.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001132.Text) Then
+        If Not Decimal.TryParse(J001132.Text, Nothing) Then
             J001132.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1803,7 +1803,7 @@ Partial Public Class J07046F画
         End If
         J001232.Text = StrConv(J001232.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001232.Text) Then
+        If Not Decimal.TryParse(J001232.Text, Nothing) Then
             J001232.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1815,7 +1815,7 @@ Partial Public Class J07046F画
         End If
         J001432.Text = StrConv(J001432.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001432.Text) Then
+        If Not Decimal.TryParse(J001432.Text, Nothing) Then
             J001432.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1827,7 +1827,7 @@ Partial Public Class J07046F画
         End If
         J001532.Text = StrConv(J001532.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001532.Text) Then
+        If Not Decimal.TryParse(J001532.Text, Nothing) Then
             J001532.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1840,7 +1840,7 @@ Partial Public Class J07046F画
 
         J001133.Text = StrConv(J001133.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001133.Text) Then
+        If Not Decimal.TryParse(J001133.Text, Nothing) Then
             J001133.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1852,7 +1852,7 @@ Partial Public Class J07046F画
         End If
         J001233.Text = StrConv(J001233.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001233.Text) Then
+        If Not Decimal.TryParse(J001233.Text, Nothing) Then
             J001233.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1864,7 +1864,7 @@ Partial Public Class J07046F画
         End If
         J001433.Text = StrConv(J001433.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001433.Text) Then
+        If Not Decimal.TryParse(J001433.Text, Nothing) Then
             J001433.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1876,7 +1876,7 @@ Partial Public Class J07046F画
         End If
         J001533.Text = StrConv(J001533.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001533.Text) Then
+        If Not Decimal.TryParse(J001533.Text, Nothing) Then
             J001533.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1889,7 +1889,7 @@ Partial Public Class J07046F画
 
         J001134.Text = StrConv(J001134.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001134.Text) Then
+        If Not Decimal.TryParse(J001134.Text, Nothing) Then
             J001134.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1901,7 +1901,7 @@ Partial Public Class J07046F画
         End If
         J001234.Text = StrConv(J001234.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001234.Text) Then
+        If Not Decimal.TryParse(J001234.Text, Nothing) Then
             J001234.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1913,7 +1913,7 @@ Partial Public Class J07046F画
         End If
         J001434.Text = StrConv(J001434.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001434.Text) Then
+        If Not Decimal.TryParse(J001434.Text, Nothing) Then
             J001434.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1925,7 +1925,7 @@ Partial Public Class J07046F画
         End If
         J001534.Text = StrConv(J001534.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001534.Text) Then
+        If Not Decimal.TryParse(J001534.Text, Nothing) Then
             J001534.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1938,7 +1938,7 @@ Partial Public Class J07046F画
 
         J001135.Text = StrConv(J001135.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001135.Text) Then
+        If Not Decimal.TryParse(J001135.Text, Nothing) Then
             J001135.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1950,7 +1950,7 @@ Partial Public Class J07046F画
         End If
         J001235.Text = StrConv(J001235.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001235.Text) Then
+        If Not Decimal.TryParse(J001235.Text, Nothing) Then
             J001235.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1962,7 +1962,7 @@ Partial Public Class J07046F画
         End If
         J001435.Text = StrConv(J001435.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001435.Text) Then
+        If Not Decimal.TryParse(J001435.Text, Nothing) Then
             J001435.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1974,7 +1974,7 @@ Partial Public Class J07046F画
         End If
         J001535.Text = StrConv(J001535.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001535.Text) Then
+        If Not Decimal.TryParse(J001535.Text, Nothing) Then
             J001535.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1987,7 +1987,7 @@ Partial Public Class J07046F画
 
         J001136.Text = StrConv(J001136.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001136.Text) Then
+        If Not Decimal.TryParse(J001136.Text, Nothing) Then
             J001136.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -1999,7 +1999,7 @@ Partial Public Class J07046F画
         End If
         J001236.Text = StrConv(J001236.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001236.Text) Then
+        If Not Decimal.TryParse(J001236.Text, Nothing) Then
             J001236.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -2011,7 +2011,7 @@ Partial Public Class J07046F画
         End If
         J001436.Text = StrConv(J001436.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001436.Text) Then
+        If Not Decimal.TryParse(J001436.Text, Nothing) Then
             J001436.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then
@@ -2023,7 +2023,7 @@ Partial Public Class J07046F画
         End If
         J001536.Text = StrConv(J001536.Text, VbStrConv.Narrow, 0) 'KeyPressイベントではWebの処理系で日本語入力に対応できないため
         'もし日本語がきても数字に変換
-        If Not IsNumeric(J001536.Text) Then
+        If Not Decimal.TryParse(J001536.Text, Nothing) Then
             J001536.Text = 0
             '最初のエラーフィールドの場合
             If blnError = False Then

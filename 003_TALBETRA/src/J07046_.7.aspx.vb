@@ -21,12 +21,12 @@ Partial Public Class J07046画
         Dim objTextBox As TextBox = Nothing
 
         ' Narrow conversion comes first so that full-width digits, signs and commas typed through
-        ' an input method become half-width before IsNumeric sees them. For example, "１２３" becomes
+        ' an input method become half-width before Decimal.TryParse sees them. For example, "１２３" becomes
         ' "123" and passes. Without this step such entries would all be rejected and reset.
         J0011.Text = StrConv(J0011.Text, VbStrConv.Narrow, 0)
         ' Empty text is not numeric, so a blank field counts as an error and is filled with "0".
         ' Staff must type at least 0 in every field for the check to pass.
-        If Not IsNumeric(J0011.Text) Then
+        If Not Decimal.TryParse(J0011.Text, Nothing) Then
             ' The Integer 0 becomes the text "0" through implicit conversion, so this line only
             ' compiles with Option Strict Off. "0" itself passes on the next check, so a reset
             ' field no longer blocks once the user resubmits without changing it.
@@ -41,7 +41,7 @@ Partial Public Class J07046画
         Else
             ' Decimal.Parse with its default number style accepts thousands separators in the
             ' current culture, the same culture String.Format writes with. So a value formatted by
-            ' an earlier check, such as "1,234,567", passes IsNumeric and parses back to the same
+            ' an earlier check, such as "1,234,567", passes Decimal.TryParse and parses back to the same
             ' amount, and running the check again leaves valid fields unchanged. Examples: 1234567
             ' becomes "1,234,567", 0 becomes "0" because the last placeholder is 0, and -5000
             ' becomes "-5,000". The format has no decimal places, so a fraction is rounded for
@@ -53,7 +53,7 @@ Partial Public Class J07046画
         ' format or reset. When adding or editing a block, keep the field name identical in all
         ' five places it appears. A mismatched name would check one box and write to another.
         J0012.Text = StrConv(J0012.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0012.Text) Then
+        If Not Decimal.TryParse(J0012.Text, Nothing) Then
             J0012.Text = 0
             If bln入力エラー = False Then
                 bln入力エラー = True
@@ -63,7 +63,7 @@ Partial Public Class J07046画
             J0012.Text = String.Format("{0:###,###,###,##0}", CDec(J0012.Text))
         End If
         J0015.Text = StrConv(J0015.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0015.Text) Then
+        If Not Decimal.TryParse(J0015.Text, Nothing) Then
             J0015.Text = 0
             If bln入力エラー = False Then
                 bln入力エラー = True
@@ -73,7 +73,7 @@ Partial Public Class J07046画
             J0015.Text = String.Format("{0:###,###,###,##0}", CDec(J0015.Text))
         End If
         J0016.Text = StrConv(J0016.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0016.Text) Then
+        If Not Decimal.TryParse(J0016.Text, Nothing) Then
             J0016.Text = 0
             If bln入力エラー = False Then
                 bln入力エラー = True
@@ -83,7 +83,7 @@ Partial Public Class J07046画
             J0016.Text = String.Format("{0:###,###,###,##0}", CDec(J0016.Text))
         End If
         J0017.Text = StrConv(J0017.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0017.Text) Then
+        If Not Decimal.TryParse(J0017.Text, Nothing) Then
             J0017.Text = 0
             If bln入力エラー = False Then
                 bln入力エラー = True
@@ -97,7 +97,7 @@ Partial Public Class J07046画
         ' four fields each, while the other groups hold five. The position of each block in this
         ' sequence sets its priority for focus.
         J0031.Text = StrConv(J0031.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0031.Text) Then
+        If Not Decimal.TryParse(J0031.Text, Nothing) Then
             J0031.Text = 0
             If bln入力エラー = False Then
                 bln入力エラー = True
@@ -107,7 +107,7 @@ Partial Public Class J07046画
             J0031.Text = String.Format("{0:###,###,###,##0}", CDec(J0031.Text))
         End If
         J0032.Text = StrConv(J0032.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0032.Text) Then
+        If Not Decimal.TryParse(J0032.Text, Nothing) Then
             J0032.Text = 0
             If bln入力エラー = False Then
                 bln入力エラー = True
@@ -117,7 +117,7 @@ Partial Public Class J07046画
             J0032.Text = String.Format("{0:###,###,###,##0}", CDec(J0032.Text))
         End If
         J0035.Text = StrConv(J0035.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0035.Text) Then
+        If Not Decimal.TryParse(J0035.Text, Nothing) Then
             J0035.Text = 0
             If bln入力エラー = False Then
                 bln入力エラー = True
@@ -127,7 +127,7 @@ Partial Public Class J07046画
             J0035.Text = String.Format("{0:###,###,###,##0}", CDec(J0035.Text))
         End If
         J0036.Text = StrConv(J0036.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0036.Text) Then
+        If Not Decimal.TryParse(J0036.Text, Nothing) Then
             J0036.Text = 0
             If bln入力エラー = False Then
                 bln入力エラー = True
@@ -137,7 +137,7 @@ Partial Public Class J07046画
             J0036.Text = String.Format("{0:###,###,###,##0}", CDec(J0036.Text))
         End If
         J0037.Text = StrConv(J0037.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0037.Text) Then
+        If Not Decimal.TryParse(J0037.Text, Nothing) Then
             J0037.Text = 0
             If bln入力エラー = False Then
                 bln入力エラー = True
@@ -148,7 +148,7 @@ Partial Public Class J07046画
         End If
 
         J0051.Text = StrConv(J0051.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0051.Text) Then
+        If Not Decimal.TryParse(J0051.Text, Nothing) Then
             J0051.Text = 0
             If bln入力エラー = False Then
                 bln入力エラー = True
@@ -158,7 +158,7 @@ Partial Public Class J07046画
             J0051.Text = String.Format("{0:###,###,###,##0}", CDec(J0051.Text))
         End If
         J0052.Text = StrConv(J0052.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0052.Text) Then
+        If Not Decimal.TryParse(J0052.Text, Nothing) Then
             J0052.Text = 0
             If bln入力エラー = False Then
                 bln入力エラー = True
@@ -168,7 +168,7 @@ Partial Public Class J07046画
             J0052.Text = String.Format("{0:###,###,###,##0}", CDec(J0052.Text))
         End If
         J0055.Text = StrConv(J0055.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0055.Text) Then
+        If Not Decimal.TryParse(J0055.Text, Nothing) Then
             J0055.Text = 0
             If bln入力エラー = False Then
                 bln入力エラー = True
@@ -178,7 +178,7 @@ Partial Public Class J07046画
             J0055.Text = String.Format("{0:###,###,###,##0}", CDec(J0055.Text))
         End If
         J0056.Text = StrConv(J0056.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0056.Text) Then
+        If Not Decimal.TryParse(J0056.Text, Nothing) Then
             J0056.Text = 0
             If bln入力エラー = False Then
                 bln入力エラー = True
@@ -188,7 +188,7 @@ Partial Public Class J07046画
             J0056.Text = String.Format("{0:###,###,###,##0}", CDec(J0056.Text))
         End If
         J0057.Text = StrConv(J0057.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0057.Text) Then
+        If Not Decimal.TryParse(J0057.Text, Nothing) Then
             J0057.Text = 0
             If bln入力エラー = False Then
                 bln入力エラー = True
@@ -199,7 +199,7 @@ Partial Public Class J07046画
         End If
 
         J0071.Text = StrConv(J0071.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0071.Text) Then
+        If Not Decimal.TryParse(J0071.Text, Nothing) Then
             J0071.Text = 0
             If bln入力エラー = False Then
                 bln入力エラー = True
@@ -209,7 +209,7 @@ Partial Public Class J07046画
             J0071.Text = String.Format("{0:###,###,###,##0}", CDec(J0071.Text))
         End If
         J0072.Text = StrConv(J0072.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0072.Text) Then
+        If Not Decimal.TryParse(J0072.Text, Nothing) Then
             J0072.Text = 0
             If bln入力エラー = False Then
                 bln入力エラー = True
@@ -219,7 +219,7 @@ Partial Public Class J07046画
             J0072.Text = String.Format("{0:###,###,###,##0}", CDec(J0072.Text))
         End If
         J0075.Text = StrConv(J0075.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0075.Text) Then
+        If Not Decimal.TryParse(J0075.Text, Nothing) Then
             J0075.Text = 0
             If bln入力エラー = False Then
                 bln入力エラー = True
@@ -229,7 +229,7 @@ Partial Public Class J07046画
             J0075.Text = String.Format("{0:###,###,###,##0}", CDec(J0075.Text))
         End If
         J0076.Text = StrConv(J0076.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0076.Text) Then
+        If Not Decimal.TryParse(J0076.Text, Nothing) Then
             J0076.Text = 0
             If bln入力エラー = False Then
                 bln入力エラー = True
@@ -240,7 +240,7 @@ Partial Public Class J07046画
         End If
 
         J0091.Text = StrConv(J0091.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0091.Text) Then
+        If Not Decimal.TryParse(J0091.Text, Nothing) Then
             J0091.Text = 0
             If bln入力エラー = False Then
                 bln入力エラー = True
@@ -250,7 +250,7 @@ Partial Public Class J07046画
             J0091.Text = String.Format("{0:###,###,###,##0}", CDec(J0091.Text))
         End If
         J0092.Text = StrConv(J0092.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0092.Text) Then
+        If Not Decimal.TryParse(J0092.Text, Nothing) Then
             J0092.Text = 0
             If bln入力エラー = False Then
                 bln入力エラー = True
@@ -260,7 +260,7 @@ Partial Public Class J07046画
             J0092.Text = String.Format("{0:###,###,###,##0}", CDec(J0092.Text))
         End If
         J0095.Text = StrConv(J0095.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0095.Text) Then
+        If Not Decimal.TryParse(J0095.Text, Nothing) Then
             J0095.Text = 0
             If bln入力エラー = False Then
                 bln入力エラー = True
@@ -270,7 +270,7 @@ Partial Public Class J07046画
             J0095.Text = String.Format("{0:###,###,###,##0}", CDec(J0095.Text))
         End If
         J0096.Text = StrConv(J0096.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0096.Text) Then
+        If Not Decimal.TryParse(J0096.Text, Nothing) Then
             J0096.Text = 0
             If bln入力エラー = False Then
                 bln入力エラー = True
@@ -281,7 +281,7 @@ Partial Public Class J07046画
         End If
 
         J0111.Text = StrConv(J0111.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0111.Text) Then
+        If Not Decimal.TryParse(J0111.Text, Nothing) Then
             J0111.Text = 0
             If bln入力エラー = False Then
                 bln入力エラー = True
@@ -291,7 +291,7 @@ Partial Public Class J07046画
             J0111.Text = String.Format("{0:###,###,###,##0}", CDec(J0111.Text))
         End If
         J0112.Text = StrConv(J0112.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0112.Text) Then
+        If Not Decimal.TryParse(J0112.Text, Nothing) Then
             J0112.Text = 0
             If bln入力エラー = False Then
                 bln入力エラー = True
@@ -301,7 +301,7 @@ Partial Public Class J07046画
             J0112.Text = String.Format("{0:###,###,###,##0}", CDec(J0112.Text))
         End If
         J0115.Text = StrConv(J0115.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0115.Text) Then
+        If Not Decimal.TryParse(J0115.Text, Nothing) Then
             J0115.Text = 0
             If bln入力エラー = False Then
                 bln入力エラー = True
@@ -311,7 +311,7 @@ Partial Public Class J07046画
             J0115.Text = String.Format("{0:###,###,###,##0}", CDec(J0115.Text))
         End If
         J0116.Text = StrConv(J0116.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0116.Text) Then
+        If Not Decimal.TryParse(J0116.Text, Nothing) Then
             J0116.Text = 0
             If bln入力エラー = False Then
                 bln入力エラー = True
@@ -322,7 +322,7 @@ Partial Public Class J07046画
         End If
 
         J0131.Text = StrConv(J0131.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0131.Text) Then
+        If Not Decimal.TryParse(J0131.Text, Nothing) Then
             J0131.Text = 0
             If bln入力エラー = False Then
                 bln入力エラー = True
@@ -332,7 +332,7 @@ Partial Public Class J07046画
             J0131.Text = String.Format("{0:###,###,###,##0}", CDec(J0131.Text))
         End If
         J0132.Text = StrConv(J0132.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0132.Text) Then
+        If Not Decimal.TryParse(J0132.Text, Nothing) Then
             J0132.Text = 0
             If bln入力エラー = False Then
                 bln入力エラー = True
@@ -342,7 +342,7 @@ Partial Public Class J07046画
             J0132.Text = String.Format("{0:###,###,###,##0}", CDec(J0132.Text))
         End If
         J0135.Text = StrConv(J0135.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0135.Text) Then
+        If Not Decimal.TryParse(J0135.Text, Nothing) Then
             J0135.Text = 0
             If bln入力エラー = False Then
                 bln入力エラー = True
@@ -352,7 +352,7 @@ Partial Public Class J07046画
             J0135.Text = String.Format("{0:###,###,###,##0}", CDec(J0135.Text))
         End If
         J0136.Text = StrConv(J0136.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0136.Text) Then
+        If Not Decimal.TryParse(J0136.Text, Nothing) Then
             J0136.Text = 0
             If bln入力エラー = False Then
                 bln入力エラー = True
@@ -362,7 +362,7 @@ Partial Public Class J07046画
             J0136.Text = String.Format("{0:###,###,###,##0}", CDec(J0136.Text))
         End If
         J0137.Text = StrConv(J0137.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0137.Text) Then
+        If Not Decimal.TryParse(J0137.Text, Nothing) Then
             J0137.Text = 0
             If bln入力エラー = False Then
                 bln入力エラー = True
@@ -373,7 +373,7 @@ Partial Public Class J07046画
         End If
 
         J0141.Text = StrConv(J0141.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0141.Text) Then
+        If Not Decimal.TryParse(J0141.Text, Nothing) Then
             J0141.Text = 0
             If bln入力エラー = False Then
                 bln入力エラー = True
@@ -383,7 +383,7 @@ Partial Public Class J07046画
             J0141.Text = String.Format("{0:###,###,###,##0}", CDec(J0141.Text))
         End If
         J0142.Text = StrConv(J0142.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0142.Text) Then
+        If Not Decimal.TryParse(J0142.Text, Nothing) Then
             J0142.Text = 0
             If bln入力エラー = False Then
                 bln入力エラー = True
@@ -393,7 +393,7 @@ Partial Public Class J07046画
             J0142.Text = String.Format("{0:###,###,###,##0}", CDec(J0142.Text))
         End If
         J0145.Text = StrConv(J0145.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0145.Text) Then
+        If Not Decimal.TryParse(J0145.Text, Nothing) Then
             J0145.Text = 0
             If bln入力エラー = False Then
                 bln入力エラー = True
@@ -403,7 +403,7 @@ Partial Public Class J07046画
             J0145.Text = String.Format("{0:###,###,###,##0}", CDec(J0145.Text))
         End If
         J0146.Text = StrConv(J0146.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0146.Text) Then
+        If Not Decimal.TryParse(J0146.Text, Nothing) Then
             J0146.Text = 0
             If bln入力エラー = False Then
                 bln入力エラー = True
@@ -413,7 +413,7 @@ Partial Public Class J07046画
             J0146.Text = String.Format("{0:###,###,###,##0}", CDec(J0146.Text))
         End If
         J0147.Text = StrConv(J0147.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0147.Text) Then
+        If Not Decimal.TryParse(J0147.Text, Nothing) Then
             J0147.Text = 0
             If bln入力エラー = False Then
                 bln入力エラー = True
@@ -424,7 +424,7 @@ Partial Public Class J07046画
         End If
 
         J0161.Text = StrConv(J0161.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0161.Text) Then
+        If Not Decimal.TryParse(J0161.Text, Nothing) Then
             J0161.Text = 0
             If bln入力エラー = False Then
                 bln入力エラー = True
@@ -434,7 +434,7 @@ Partial Public Class J07046画
             J0161.Text = String.Format("{0:###,###,###,##0}", CDec(J0161.Text))
         End If
         J0162.Text = StrConv(J0162.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0162.Text) Then
+        If Not Decimal.TryParse(J0162.Text, Nothing) Then
             J0162.Text = 0
             If bln入力エラー = False Then
                 bln入力エラー = True
@@ -444,7 +444,7 @@ Partial Public Class J07046画
             J0162.Text = String.Format("{0:###,###,###,##0}", CDec(J0162.Text))
         End If
         J0165.Text = StrConv(J0165.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0165.Text) Then
+        If Not Decimal.TryParse(J0165.Text, Nothing) Then
             J0165.Text = 0
             If bln入力エラー = False Then
                 bln入力エラー = True
@@ -454,7 +454,7 @@ Partial Public Class J07046画
             J0165.Text = String.Format("{0:###,###,###,##0}", CDec(J0165.Text))
         End If
         J0166.Text = StrConv(J0166.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0166.Text) Then
+        If Not Decimal.TryParse(J0166.Text, Nothing) Then
             J0166.Text = 0
             If bln入力エラー = False Then
                 bln入力エラー = True
@@ -464,7 +464,7 @@ Partial Public Class J07046画
             J0166.Text = String.Format("{0:###,###,###,##0}", CDec(J0166.Text))
         End If
         J0167.Text = StrConv(J0167.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0167.Text) Then
+        If Not Decimal.TryParse(J0167.Text, Nothing) Then
             J0167.Text = 0
             If bln入力エラー = False Then
                 bln入力エラー = True
@@ -475,7 +475,7 @@ Partial Public Class J07046画
         End If
 
         J0171.Text = StrConv(J0171.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0171.Text) Then
+        If Not Decimal.TryParse(J0171.Text, Nothing) Then
             J0171.Text = 0
             If bln入力エラー = False Then
                 bln入力エラー = True
@@ -485,7 +485,7 @@ Partial Public Class J07046画
             J0171.Text = String.Format("{0:###,###,###,##0}", CDec(J0171.Text))
         End If
         J0172.Text = StrConv(J0172.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0172.Text) Then
+        If Not Decimal.TryParse(J0172.Text, Nothing) Then
             J0172.Text = 0
             If bln入力エラー = False Then
                 bln入力エラー = True
@@ -495,7 +495,7 @@ Partial Public Class J07046画
             J0172.Text = String.Format("{0:###,###,###,##0}", CDec(J0172.Text))
         End If
         J0175.Text = StrConv(J0175.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0175.Text) Then
+        If Not Decimal.TryParse(J0175.Text, Nothing) Then
             J0175.Text = 0
             If bln入力エラー = False Then
                 bln入力エラー = True
@@ -505,7 +505,7 @@ Partial Public Class J07046画
             J0175.Text = String.Format("{0:###,###,###,##0}", CDec(J0175.Text))
         End If
         J0176.Text = StrConv(J0176.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0176.Text) Then
+        If Not Decimal.TryParse(J0176.Text, Nothing) Then
             J0176.Text = 0
             If bln入力エラー = False Then
                 bln入力エラー = True
@@ -515,7 +515,7 @@ Partial Public Class J07046画
             J0176.Text = String.Format("{0:###,###,###,##0}", CDec(J0176.Text))
         End If
         J0177.Text = StrConv(J0177.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0177.Text) Then
+        If Not Decimal.TryParse(J0177.Text, Nothing) Then
             J0177.Text = 0
             If bln入力エラー = False Then
                 bln入力エラー = True

@@ -24,7 +24,7 @@ Partial Public Class J070211FZ画
         J001101.Text = StrConv(J001101.Text, VbStrConv.Narrow)
         ' An empty or blank box is not numeric. Leaving a field empty therefore counts as a
         ' failure, and the box is filled with "0" rather than skipped.
-        If IsNumeric(J001101.Text) = False Then
+        If Decimal.TryParse(J001101.Text, Nothing) = False Then
             ' Relies on Option Strict Off to turn the integer 0 into the text "0". The value is
             ' not passed through the format, but "0" is also what the format yields for zero.
             J001101.Text = 0
@@ -48,7 +48,7 @@ Partial Public Class J070211FZ画
         ' Fields within a group are checked in name order, so J001201 gets focus only when J001101
         ' passed.
         J001201.Text = StrConv(J001201.Text, VbStrConv.Narrow)
-        If IsNumeric(J001201.Text) = False Then
+        If Decimal.TryParse(J001201.Text, Nothing) = False Then
             J001201.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -58,7 +58,7 @@ Partial Public Class J070211FZ画
             J001201.Text = String.Format("{0:###,###,###,##0}", CDec(J001201.Text))
         End If
         J001401.Text = StrConv(J001401.Text, VbStrConv.Narrow)
-        If IsNumeric(J001401.Text) = False Then
+        If Decimal.TryParse(J001401.Text, Nothing) = False Then
             J001401.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -68,7 +68,7 @@ Partial Public Class J070211FZ画
             J001401.Text = String.Format("{0:###,###,###,##0}", CDec(J001401.Text))
         End If
         J001501.Text = StrConv(J001501.Text, VbStrConv.Narrow)
-        If IsNumeric(J001501.Text) = False Then
+        If Decimal.TryParse(J001501.Text, Nothing) = False Then
             J001501.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -78,7 +78,7 @@ Partial Public Class J070211FZ画
             J001501.Text = String.Format("{0:###,###,###,##0}", CDec(J001501.Text))
         End If
         J001601.Text = StrConv(J001601.Text, VbStrConv.Narrow)
-        If IsNumeric(J001601.Text) = False Then
+        If Decimal.TryParse(J001601.Text, Nothing) = False Then
             J001601.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -90,7 +90,7 @@ Partial Public Class J070211FZ画
         ' Fields ending 02 are checked only after all five fields ending 01. A failure here takes
         ' focus only when that earlier group was clean.
         J001102.Text = StrConv(J001102.Text, VbStrConv.Narrow)
-        If IsNumeric(J001102.Text) = False Then
+        If Decimal.TryParse(J001102.Text, Nothing) = False Then
             J001102.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -100,7 +100,7 @@ Partial Public Class J070211FZ画
             J001102.Text = String.Format("{0:###,###,###,##0}", CDec(J001102.Text))
         End If
         J001202.Text = StrConv(J001202.Text, VbStrConv.Narrow)
-        If IsNumeric(J001202.Text) = False Then
+        If Decimal.TryParse(J001202.Text, Nothing) = False Then
             J001202.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -110,7 +110,7 @@ Partial Public Class J070211FZ画
             J001202.Text = String.Format("{0:###,###,###,##0}", CDec(J001202.Text))
         End If
         J001402.Text = StrConv(J001402.Text, VbStrConv.Narrow)
-        If IsNumeric(J001402.Text) = False Then
+        If Decimal.TryParse(J001402.Text, Nothing) = False Then
             J001402.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -120,7 +120,7 @@ Partial Public Class J070211FZ画
             J001402.Text = String.Format("{0:###,###,###,##0}", CDec(J001402.Text))
         End If
         J001502.Text = StrConv(J001502.Text, VbStrConv.Narrow)
-        If IsNumeric(J001502.Text) = False Then
+        If Decimal.TryParse(J001502.Text, Nothing) = False Then
             J001502.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -130,7 +130,7 @@ Partial Public Class J070211FZ画
             J001502.Text = String.Format("{0:###,###,###,##0}", CDec(J001502.Text))
         End If
         J001602.Text = StrConv(J001602.Text, VbStrConv.Narrow)
-        If IsNumeric(J001602.Text) = False Then
+        If Decimal.TryParse(J001602.Text, Nothing) = False Then
             J001602.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -142,7 +142,7 @@ Partial Public Class J070211FZ画
         ' Group 03 follows the same steps. Full-width "１，０００" is narrowed to "1,000" and parses to
         ' 1000, so it is shown as "1,000" again.
         J001103.Text = StrConv(J001103.Text, VbStrConv.Narrow)
-        If IsNumeric(J001103.Text) = False Then
+        If Decimal.TryParse(J001103.Text, Nothing) = False Then
             J001103.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -152,7 +152,7 @@ Partial Public Class J070211FZ画
             J001103.Text = String.Format("{0:###,###,###,##0}", CDec(J001103.Text))
         End If
         J001203.Text = StrConv(J001203.Text, VbStrConv.Narrow)
-        If IsNumeric(J001203.Text) = False Then
+        If Decimal.TryParse(J001203.Text, Nothing) = False Then
             J001203.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -162,7 +162,7 @@ Partial Public Class J070211FZ画
             J001203.Text = String.Format("{0:###,###,###,##0}", CDec(J001203.Text))
         End If
         J001403.Text = StrConv(J001403.Text, VbStrConv.Narrow)
-        If IsNumeric(J001403.Text) = False Then
+        If Decimal.TryParse(J001403.Text, Nothing) = False Then
             J001403.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -172,7 +172,7 @@ Partial Public Class J070211FZ画
             J001403.Text = String.Format("{0:###,###,###,##0}", CDec(J001403.Text))
         End If
         J001503.Text = StrConv(J001503.Text, VbStrConv.Narrow)
-        If IsNumeric(J001503.Text) = False Then
+        If Decimal.TryParse(J001503.Text, Nothing) = False Then
             J001503.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -182,7 +182,7 @@ Partial Public Class J070211FZ画
             J001503.Text = String.Format("{0:###,###,###,##0}", CDec(J001503.Text))
         End If
         J001603.Text = StrConv(J001603.Text, VbStrConv.Narrow)
-        If IsNumeric(J001603.Text) = False Then
+        If Decimal.TryParse(J001603.Text, Nothing) = False Then
             J001603.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -194,7 +194,7 @@ Partial Public Class J070211FZ画
         ' Group 04 is reached after fifteen earlier checks. A box with letters, such as "1a", is
         ' reset to "0" here even when an earlier field already failed.
         J001104.Text = StrConv(J001104.Text, VbStrConv.Narrow)
-        If IsNumeric(J001104.Text) = False Then
+        If Decimal.TryParse(J001104.Text, Nothing) = False Then
             J001104.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -204,7 +204,7 @@ Partial Public Class J070211FZ画
             J001104.Text = String.Format("{0:###,###,###,##0}", CDec(J001104.Text))
         End If
         J001204.Text = StrConv(J001204.Text, VbStrConv.Narrow)
-        If IsNumeric(J001204.Text) = False Then
+        If Decimal.TryParse(J001204.Text, Nothing) = False Then
             J001204.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -214,7 +214,7 @@ Partial Public Class J070211FZ画
             J001204.Text = String.Format("{0:###,###,###,##0}", CDec(J001204.Text))
         End If
         J001404.Text = StrConv(J001404.Text, VbStrConv.Narrow)
-        If IsNumeric(J001404.Text) = False Then
+        If Decimal.TryParse(J001404.Text, Nothing) = False Then
             J001404.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -224,7 +224,7 @@ Partial Public Class J070211FZ画
             J001404.Text = String.Format("{0:###,###,###,##0}", CDec(J001404.Text))
         End If
         J001504.Text = StrConv(J001504.Text, VbStrConv.Narrow)
-        If IsNumeric(J001504.Text) = False Then
+        If Decimal.TryParse(J001504.Text, Nothing) = False Then
             J001504.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -234,7 +234,7 @@ Partial Public Class J070211FZ画
             J001504.Text = String.Format("{0:###,###,###,##0}", CDec(J001504.Text))
         End If
         J001604.Text = StrConv(J001604.Text, VbStrConv.Narrow)
-        If IsNumeric(J001604.Text) = False Then
+        If Decimal.TryParse(J001604.Text, Nothing) = False Then
             J001604.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -246,7 +246,7 @@ Partial Public Class J070211FZ画
         ' Group 05 is checked in full even after a failure, so a valid "12.34" here is still
         ' rewritten as "12" before the function returns False.
         J001105.Text = StrConv(J001105.Text, VbStrConv.Narrow)
-        If IsNumeric(J001105.Text) = False Then
+        If Decimal.TryParse(J001105.Text, Nothing) = False Then
             J001105.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -256,7 +256,7 @@ Partial Public Class J070211FZ画
             J001105.Text = String.Format("{0:###,###,###,##0}", CDec(J001105.Text))
         End If
         J001205.Text = StrConv(J001205.Text, VbStrConv.Narrow)
-        If IsNumeric(J001205.Text) = False Then
+        If Decimal.TryParse(J001205.Text, Nothing) = False Then
             J001205.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -266,7 +266,7 @@ Partial Public Class J070211FZ画
             J001205.Text = String.Format("{0:###,###,###,##0}", CDec(J001205.Text))
         End If
         J001405.Text = StrConv(J001405.Text, VbStrConv.Narrow)
-        If IsNumeric(J001405.Text) = False Then
+        If Decimal.TryParse(J001405.Text, Nothing) = False Then
             J001405.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -276,7 +276,7 @@ Partial Public Class J070211FZ画
             J001405.Text = String.Format("{0:###,###,###,##0}", CDec(J001405.Text))
         End If
         J001505.Text = StrConv(J001505.Text, VbStrConv.Narrow)
-        If IsNumeric(J001505.Text) = False Then
+        If Decimal.TryParse(J001505.Text, Nothing) = False Then
             J001505.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -286,7 +286,7 @@ Partial Public Class J070211FZ画
             J001505.Text = String.Format("{0:###,###,###,##0}", CDec(J001505.Text))
         End If
         J001605.Text = StrConv(J001605.Text, VbStrConv.Narrow)
-        If IsNumeric(J001605.Text) = False Then
+        If Decimal.TryParse(J001605.Text, Nothing) = False Then
             J001605.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -298,7 +298,7 @@ Partial Public Class J070211FZ画
         ' For group 06, focus moves here only if all thirty fields ending 01 to 05 passed, because
         ' the first failure keeps the target.
         J001106.Text = StrConv(J001106.Text, VbStrConv.Narrow)
-        If IsNumeric(J001106.Text) = False Then
+        If Decimal.TryParse(J001106.Text, Nothing) = False Then
             J001106.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -308,7 +308,7 @@ Partial Public Class J070211FZ画
             J001106.Text = String.Format("{0:###,###,###,##0}", CDec(J001106.Text))
         End If
         J001206.Text = StrConv(J001206.Text, VbStrConv.Narrow)
-        If IsNumeric(J001206.Text) = False Then
+        If Decimal.TryParse(J001206.Text, Nothing) = False Then
             J001206.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -318,7 +318,7 @@ Partial Public Class J070211FZ画
             J001206.Text = String.Format("{0:###,###,###,##0}", CDec(J001206.Text))
         End If
         J001406.Text = StrConv(J001406.Text, VbStrConv.Narrow)
-        If IsNumeric(J001406.Text) = False Then
+        If Decimal.TryParse(J001406.Text, Nothing) = False Then
             J001406.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -328,7 +328,7 @@ Partial Public Class J070211FZ画
             J001406.Text = String.Format("{0:###,###,###,##0}", CDec(J001406.Text))
         End If
         J001506.Text = StrConv(J001506.Text, VbStrConv.Narrow)
-        If IsNumeric(J001506.Text) = False Then
+        If Decimal.TryParse(J001506.Text, Nothing) = False Then
             J001506.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -338,7 +338,7 @@ Partial Public Class J070211FZ画
             J001506.Text = String.Format("{0:###,###,###,##0}", CDec(J001506.Text))
         End If
         J001606.Text = StrConv(J001606.Text, VbStrConv.Narrow)
-        If IsNumeric(J001606.Text) = False Then
+        If Decimal.TryParse(J001606.Text, Nothing) = False Then
             J001606.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -350,7 +350,7 @@ Partial Public Class J070211FZ画
         ' Group 07 uses the same order: J0011, J0012, J0014, J0015, J0016. A grouped entry such as
         ' "-1,000" stays "-1,000".
         J001107.Text = StrConv(J001107.Text, VbStrConv.Narrow)
-        If IsNumeric(J001107.Text) = False Then
+        If Decimal.TryParse(J001107.Text, Nothing) = False Then
             J001107.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -360,7 +360,7 @@ Partial Public Class J070211FZ画
             J001107.Text = String.Format("{0:###,###,###,##0}", CDec(J001107.Text))
         End If
         J001207.Text = StrConv(J001207.Text, VbStrConv.Narrow)
-        If IsNumeric(J001207.Text) = False Then
+        If Decimal.TryParse(J001207.Text, Nothing) = False Then
             J001207.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -370,7 +370,7 @@ Partial Public Class J070211FZ画
             J001207.Text = String.Format("{0:###,###,###,##0}", CDec(J001207.Text))
         End If
         J001407.Text = StrConv(J001407.Text, VbStrConv.Narrow)
-        If IsNumeric(J001407.Text) = False Then
+        If Decimal.TryParse(J001407.Text, Nothing) = False Then
             J001407.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -380,7 +380,7 @@ Partial Public Class J070211FZ画
             J001407.Text = String.Format("{0:###,###,###,##0}", CDec(J001407.Text))
         End If
         J001507.Text = StrConv(J001507.Text, VbStrConv.Narrow)
-        If IsNumeric(J001507.Text) = False Then
+        If Decimal.TryParse(J001507.Text, Nothing) = False Then
             J001507.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -390,7 +390,7 @@ Partial Public Class J070211FZ画
             J001507.Text = String.Format("{0:###,###,###,##0}", CDec(J001507.Text))
         End If
         J001607.Text = StrConv(J001607.Text, VbStrConv.Narrow)
-        If IsNumeric(J001607.Text) = False Then
+        If Decimal.TryParse(J001607.Text, Nothing) = False Then
             J001607.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -402,7 +402,7 @@ Partial Public Class J070211FZ画
         ' In group 08, a blank box fails like any non-numeric text. It ends up showing "0", and
         ' the function returns False.
         J001108.Text = StrConv(J001108.Text, VbStrConv.Narrow)
-        If IsNumeric(J001108.Text) = False Then
+        If Decimal.TryParse(J001108.Text, Nothing) = False Then
             J001108.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -412,7 +412,7 @@ Partial Public Class J070211FZ画
             J001108.Text = String.Format("{0:###,###,###,##0}", CDec(J001108.Text))
         End If
         J001208.Text = StrConv(J001208.Text, VbStrConv.Narrow)
-        If IsNumeric(J001208.Text) = False Then
+        If Decimal.TryParse(J001208.Text, Nothing) = False Then
             J001208.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -422,7 +422,7 @@ Partial Public Class J070211FZ画
             J001208.Text = String.Format("{0:###,###,###,##0}", CDec(J001208.Text))
         End If
         J001408.Text = StrConv(J001408.Text, VbStrConv.Narrow)
-        If IsNumeric(J001408.Text) = False Then
+        If Decimal.TryParse(J001408.Text, Nothing) = False Then
             J001408.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -432,7 +432,7 @@ Partial Public Class J070211FZ画
             J001408.Text = String.Format("{0:###,###,###,##0}", CDec(J001408.Text))
         End If
         J001508.Text = StrConv(J001508.Text, VbStrConv.Narrow)
-        If IsNumeric(J001508.Text) = False Then
+        If Decimal.TryParse(J001508.Text, Nothing) = False Then
             J001508.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -442,7 +442,7 @@ Partial Public Class J070211FZ画
             J001508.Text = String.Format("{0:###,###,###,##0}", CDec(J001508.Text))
         End If
         J001608.Text = StrConv(J001608.Text, VbStrConv.Narrow)
-        If IsNumeric(J001608.Text) = False Then
+        If Decimal.TryParse(J001608.Text, Nothing) = False Then
             J001608.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -454,7 +454,7 @@ Partial Public Class J070211FZ画
         ' Group 09 rounds fractions away: "99999.7" becomes "100,000", and the separator is
         ' inserted after the value is rounded.
         J001109.Text = StrConv(J001109.Text, VbStrConv.Narrow)
-        If IsNumeric(J001109.Text) = False Then
+        If Decimal.TryParse(J001109.Text, Nothing) = False Then
             J001109.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -464,7 +464,7 @@ Partial Public Class J070211FZ画
             J001109.Text = String.Format("{0:###,###,###,##0}", CDec(J001109.Text))
         End If
         J001209.Text = StrConv(J001209.Text, VbStrConv.Narrow)
-        If IsNumeric(J001209.Text) = False Then
+        If Decimal.TryParse(J001209.Text, Nothing) = False Then
             J001209.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -474,7 +474,7 @@ Partial Public Class J070211FZ画
             J001209.Text = String.Format("{0:###,###,###,##0}", CDec(J001209.Text))
         End If
         J001409.Text = StrConv(J001409.Text, VbStrConv.Narrow)
-        If IsNumeric(J001409.Text) = False Then
+        If Decimal.TryParse(J001409.Text, Nothing) = False Then
             J001409.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -484,7 +484,7 @@ Partial Public Class J070211FZ画
             J001409.Text = String.Format("{0:###,###,###,##0}", CDec(J001409.Text))
         End If
         J001509.Text = StrConv(J001509.Text, VbStrConv.Narrow)
-        If IsNumeric(J001509.Text) = False Then
+        If Decimal.TryParse(J001509.Text, Nothing) = False Then
             J001509.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -494,7 +494,7 @@ Partial Public Class J070211FZ画
             J001509.Text = String.Format("{0:###,###,###,##0}", CDec(J001509.Text))
         End If
         J001609.Text = StrConv(J001609.Text, VbStrConv.Narrow)
-        If IsNumeric(J001609.Text) = False Then
+        If Decimal.TryParse(J001609.Text, Nothing) = False Then
             J001609.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -506,7 +506,7 @@ Partial Public Class J070211FZ画
         ' Group 10 is checked only after the fifty fields before it. Every box, valid or not, is
         ' rewritten before the warning.
         J001110.Text = StrConv(J001110.Text, VbStrConv.Narrow)
-        If IsNumeric(J001110.Text) = False Then
+        If Decimal.TryParse(J001110.Text, Nothing) = False Then
             J001110.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -516,7 +516,7 @@ Partial Public Class J070211FZ画
             J001110.Text = String.Format("{0:###,###,###,##0}", CDec(J001110.Text))
         End If
         J001210.Text = StrConv(J001210.Text, VbStrConv.Narrow)
-        If IsNumeric(J001210.Text) = False Then
+        If Decimal.TryParse(J001210.Text, Nothing) = False Then
             J001210.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -526,7 +526,7 @@ Partial Public Class J070211FZ画
             J001210.Text = String.Format("{0:###,###,###,##0}", CDec(J001210.Text))
         End If
         J001410.Text = StrConv(J001410.Text, VbStrConv.Narrow)
-        If IsNumeric(J001410.Text) = False Then
+        If Decimal.TryParse(J001410.Text, Nothing) = False Then
             J001410.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -536,7 +536,7 @@ Partial Public Class J070211FZ画
             J001410.Text = String.Format("{0:###,###,###,##0}", CDec(J001410.Text))
         End If
         J001510.Text = StrConv(J001510.Text, VbStrConv.Narrow)
-        If IsNumeric(J001510.Text) = False Then
+        If Decimal.TryParse(J001510.Text, Nothing) = False Then
             J001510.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -546,7 +546,7 @@ Partial Public Class J070211FZ画
             J001510.Text = String.Format("{0:###,###,###,##0}", CDec(J001510.Text))
         End If
         J001610.Text = StrConv(J001610.Text, VbStrConv.Narrow)
-        If IsNumeric(J001610.Text) = False Then
+        If Decimal.TryParse(J001610.Text, Nothing) = False Then
             J001610.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -558,7 +558,7 @@ Partial Public Class J070211FZ画
         ' In group 11, a failure here cannot take focus if any field ending 01 to 10 already
         ' failed, though the box is still set to "0".
         J001111.Text = StrConv(J001111.Text, VbStrConv.Narrow)
-        If IsNumeric(J001111.Text) = False Then
+        If Decimal.TryParse(J001111.Text, Nothing) = False Then
             J001111.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -568,7 +568,7 @@ Partial Public Class J070211FZ画
             J001111.Text = String.Format("{0:###,###,###,##0}", CDec(J001111.Text))
         End If
         J001211.Text = StrConv(J001211.Text, VbStrConv.Narrow)
-        If IsNumeric(J001211.Text) = False Then
+        If Decimal.TryParse(J001211.Text, Nothing) = False Then
             J001211.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -578,7 +578,7 @@ Partial Public Class J070211FZ画
             J001211.Text = String.Format("{0:###,###,###,##0}", CDec(J001211.Text))
         End If
         J001411.Text = StrConv(J001411.Text, VbStrConv.Narrow)
-        If IsNumeric(J001411.Text) = False Then
+        If Decimal.TryParse(J001411.Text, Nothing) = False Then
             J001411.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -588,7 +588,7 @@ Partial Public Class J070211FZ画
             J001411.Text = String.Format("{0:###,###,###,##0}", CDec(J001411.Text))
         End If
         J001511.Text = StrConv(J001511.Text, VbStrConv.Narrow)
-        If IsNumeric(J001511.Text) = False Then
+        If Decimal.TryParse(J001511.Text, Nothing) = False Then
             J001511.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -598,7 +598,7 @@ Partial Public Class J070211FZ画
             J001511.Text = String.Format("{0:###,###,###,##0}", CDec(J001511.Text))
         End If
         J001611.Text = StrConv(J001611.Text, VbStrConv.Narrow)
-        If IsNumeric(J001611.Text) = False Then
+        If Decimal.TryParse(J001611.Text, Nothing) = False Then
             J001611.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -609,7 +609,7 @@ Partial Public Class J070211FZ画
         End If
         ' For group 12, narrowing comes first, so full-width "５００" passes and is shown as "500".
         J001112.Text = StrConv(J001112.Text, VbStrConv.Narrow)
-        If IsNumeric(J001112.Text) = False Then
+        If Decimal.TryParse(J001112.Text, Nothing) = False Then
             J001112.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -619,7 +619,7 @@ Partial Public Class J070211FZ画
             J001112.Text = String.Format("{0:###,###,###,##0}", CDec(J001112.Text))
         End If
         J001212.Text = StrConv(J001212.Text, VbStrConv.Narrow)
-        If IsNumeric(J001212.Text) = False Then
+        If Decimal.TryParse(J001212.Text, Nothing) = False Then
             J001212.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -629,7 +629,7 @@ Partial Public Class J070211FZ画
             J001212.Text = String.Format("{0:###,###,###,##0}", CDec(J001212.Text))
         End If
         J001412.Text = StrConv(J001412.Text, VbStrConv.Narrow)
-        If IsNumeric(J001412.Text) = False Then
+        If Decimal.TryParse(J001412.Text, Nothing) = False Then
             J001412.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -639,7 +639,7 @@ Partial Public Class J070211FZ画
             J001412.Text = String.Format("{0:###,###,###,##0}", CDec(J001412.Text))
         End If
         J001512.Text = StrConv(J001512.Text, VbStrConv.Narrow)
-        If IsNumeric(J001512.Text) = False Then
+        If Decimal.TryParse(J001512.Text, Nothing) = False Then
             J001512.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -649,7 +649,7 @@ Partial Public Class J070211FZ画
             J001512.Text = String.Format("{0:###,###,###,##0}", CDec(J001512.Text))
         End If
         J001612.Text = StrConv(J001612.Text, VbStrConv.Narrow)
-        If IsNumeric(J001612.Text) = False Then
+        If Decimal.TryParse(J001612.Text, Nothing) = False Then
             J001612.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -661,7 +661,7 @@ Partial Public Class J070211FZ画
         ' Group 13 follows the same pattern. A value already shown as "2,500" from an earlier pass
         ' is parsed and written back unchanged.
         J001113.Text = StrConv(J001113.Text, VbStrConv.Narrow)
-        If IsNumeric(J001113.Text) = False Then
+        If Decimal.TryParse(J001113.Text, Nothing) = False Then
             J001113.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -671,7 +671,7 @@ Partial Public Class J070211FZ画
             J001113.Text = String.Format("{0:###,###,###,##0}", CDec(J001113.Text))
         End If
         J001213.Text = StrConv(J001213.Text, VbStrConv.Narrow)
-        If IsNumeric(J001213.Text) = False Then
+        If Decimal.TryParse(J001213.Text, Nothing) = False Then
             J001213.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -681,7 +681,7 @@ Partial Public Class J070211FZ画
             J001213.Text = String.Format("{0:###,###,###,##0}", CDec(J001213.Text))
         End If
         J001413.Text = StrConv(J001413.Text, VbStrConv.Narrow)
-        If IsNumeric(J001413.Text) = False Then
+        If Decimal.TryParse(J001413.Text, Nothing) = False Then
             J001413.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -691,7 +691,7 @@ Partial Public Class J070211FZ画
             J001413.Text = String.Format("{0:###,###,###,##0}", CDec(J001413.Text))
         End If
         J001513.Text = StrConv(J001513.Text, VbStrConv.Narrow)
-        If IsNumeric(J001513.Text) = False Then
+        If Decimal.TryParse(J001513.Text, Nothing) = False Then
             J001513.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -701,7 +701,7 @@ Partial Public Class J070211FZ画
             J001513.Text = String.Format("{0:###,###,###,##0}", CDec(J001513.Text))
         End If
         J001613.Text = StrConv(J001613.Text, VbStrConv.Narrow)
-        If IsNumeric(J001613.Text) = False Then
+        If Decimal.TryParse(J001613.Text, Nothing) = False Then
             J001613.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -713,7 +713,7 @@ Partial Public Class J070211FZ画
         ' In group 14, the text "0" set on an earlier failed pass is numeric now. A second call
         ' treats it as a valid zero rather than a failure.
         J001114.Text = StrConv(J001114.Text, VbStrConv.Narrow)
-        If IsNumeric(J001114.Text) = False Then
+        If Decimal.TryParse(J001114.Text, Nothing) = False Then
             J001114.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -723,7 +723,7 @@ Partial Public Class J070211FZ画
             J001114.Text = String.Format("{0:###,###,###,##0}", CDec(J001114.Text))
         End If
         J001214.Text = StrConv(J001214.Text, VbStrConv.Narrow)
-        If IsNumeric(J001214.Text) = False Then
+        If Decimal.TryParse(J001214.Text, Nothing) = False Then
             J001214.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -733,7 +733,7 @@ Partial Public Class J070211FZ画
             J001214.Text = String.Format("{0:###,###,###,##0}", CDec(J001214.Text))
         End If
         J001414.Text = StrConv(J001414.Text, VbStrConv.Narrow)
-        If IsNumeric(J001414.Text) = False Then
+        If Decimal.TryParse(J001414.Text, Nothing) = False Then
             J001414.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -743,7 +743,7 @@ Partial Public Class J070211FZ画
             J001414.Text = String.Format("{0:###,###,###,##0}", CDec(J001414.Text))
         End If
         J001514.Text = StrConv(J001514.Text, VbStrConv.Narrow)
-        If IsNumeric(J001514.Text) = False Then
+        If Decimal.TryParse(J001514.Text, Nothing) = False Then
             J001514.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -753,7 +753,7 @@ Partial Public Class J070211FZ画
             J001514.Text = String.Format("{0:###,###,###,##0}", CDec(J001514.Text))
         End If
         J001614.Text = StrConv(J001614.Text, VbStrConv.Narrow)
-        If IsNumeric(J001614.Text) = False Then
+        If Decimal.TryParse(J001614.Text, Nothing) = False Then
             J001614.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -765,7 +765,7 @@ Partial Public Class J070211FZ画
         ' Group 15 is checked after seventy fields. The focus target is fixed by whichever of them
         ' failed first, if any did.
         J001115.Text = StrConv(J001115.Text, VbStrConv.Narrow)
-        If IsNumeric(J001115.Text) = False Then
+        If Decimal.TryParse(J001115.Text, Nothing) = False Then
             J001115.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -775,7 +775,7 @@ Partial Public Class J070211FZ画
             J001115.Text = String.Format("{0:###,###,###,##0}", CDec(J001115.Text))
         End If
         J001215.Text = StrConv(J001215.Text, VbStrConv.Narrow)
-        If IsNumeric(J001215.Text) = False Then
+        If Decimal.TryParse(J001215.Text, Nothing) = False Then
             J001215.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -785,7 +785,7 @@ Partial Public Class J070211FZ画
             J001215.Text = String.Format("{0:###,###,###,##0}", CDec(J001215.Text))
         End If
         J001415.Text = StrConv(J001415.Text, VbStrConv.Narrow)
-        If IsNumeric(J001415.Text) = False Then
+        If Decimal.TryParse(J001415.Text, Nothing) = False Then
             J001415.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -795,7 +795,7 @@ Partial Public Class J070211FZ画
             J001415.Text = String.Format("{0:###,###,###,##0}", CDec(J001415.Text))
         End If
         J001515.Text = StrConv(J001515.Text, VbStrConv.Narrow)
-        If IsNumeric(J001515.Text) = False Then
+        If Decimal.TryParse(J001515.Text, Nothing) = False Then
             J001515.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -805,7 +805,7 @@ Partial Public Class J070211FZ画
             J001515.Text = String.Format("{0:###,###,###,##0}", CDec(J001515.Text))
         End If
         J001615.Text = StrConv(J001615.Text, VbStrConv.Narrow)
-        If IsNumeric(J001615.Text) = False Then
+        If Decimal.TryParse(J001615.Text, Nothing) = False Then
             J001615.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -817,7 +817,7 @@ Partial Public Class J070211FZ画
         ' In group 16, large amounts keep all their digits. For example, "1234567890123" is shown
         ' as "1,234,567,890,123".
         J001116.Text = StrConv(J001116.Text, VbStrConv.Narrow)
-        If IsNumeric(J001116.Text) = False Then
+        If Decimal.TryParse(J001116.Text, Nothing) = False Then
             J001116.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -827,7 +827,7 @@ Partial Public Class J070211FZ画
             J001116.Text = String.Format("{0:###,###,###,##0}", CDec(J001116.Text))
         End If
         J001216.Text = StrConv(J001216.Text, VbStrConv.Narrow)
-        If IsNumeric(J001216.Text) = False Then
+        If Decimal.TryParse(J001216.Text, Nothing) = False Then
             J001216.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -837,7 +837,7 @@ Partial Public Class J070211FZ画
             J001216.Text = String.Format("{0:###,###,###,##0}", CDec(J001216.Text))
         End If
         J001416.Text = StrConv(J001416.Text, VbStrConv.Narrow)
-        If IsNumeric(J001416.Text) = False Then
+        If Decimal.TryParse(J001416.Text, Nothing) = False Then
             J001416.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -847,7 +847,7 @@ Partial Public Class J070211FZ画
             J001416.Text = String.Format("{0:###,###,###,##0}", CDec(J001416.Text))
         End If
         J001516.Text = StrConv(J001516.Text, VbStrConv.Narrow)
-        If IsNumeric(J001516.Text) = False Then
+        If Decimal.TryParse(J001516.Text, Nothing) = False Then
             J001516.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -857,7 +857,7 @@ Partial Public Class J070211FZ画
             J001516.Text = String.Format("{0:###,###,###,##0}", CDec(J001516.Text))
         End If
         J001616.Text = StrConv(J001616.Text, VbStrConv.Narrow)
-        If IsNumeric(J001616.Text) = False Then
+        If Decimal.TryParse(J001616.Text, Nothing) = False Then
             J001616.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -869,7 +869,7 @@ Partial Public Class J070211FZ画
         ' Group 17 uses the same per-field steps: narrow, test, then either reset and flag or
         ' reformat.
         J001117.Text = StrConv(J001117.Text, VbStrConv.Narrow)
-        If IsNumeric(J001117.Text) = False Then
+        If Decimal.TryParse(J001117.Text, Nothing) = False Then
             J001117.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -879,7 +879,7 @@ Partial Public Class J070211FZ画
             J001117.Text = String.Format("{0:###,###,###,##0}", CDec(J001117.Text))
         End If
         J001217.Text = StrConv(J001217.Text, VbStrConv.Narrow)
-        If IsNumeric(J001217.Text) = False Then
+        If Decimal.TryParse(J001217.Text, Nothing) = False Then
             J001217.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -889,7 +889,7 @@ Partial Public Class J070211FZ画
             J001217.Text = String.Format("{0:###,###,###,##0}", CDec(J001217.Text))
         End If
         J001417.Text = StrConv(J001417.Text, VbStrConv.Narrow)
-        If IsNumeric(J001417.Text) = False Then
+        If Decimal.TryParse(J001417.Text, Nothing) = False Then
             J001417.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -899,7 +899,7 @@ Partial Public Class J070211FZ画
             J001417.Text = String.Format("{0:###,###,###,##0}", CDec(J001417.Text))
         End If
         J001517.Text = StrConv(J001517.Text, VbStrConv.Narrow)
-        If IsNumeric(J001517.Text) = False Then
+        If Decimal.TryParse(J001517.Text, Nothing) = False Then
             J001517.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -909,7 +909,7 @@ Partial Public Class J070211FZ画
             J001517.Text = String.Format("{0:###,###,###,##0}", CDec(J001517.Text))
         End If
         J001617.Text = StrConv(J001617.Text, VbStrConv.Narrow)
-        If IsNumeric(J001617.Text) = False Then
+        If Decimal.TryParse(J001617.Text, Nothing) = False Then
             J001617.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -921,7 +921,7 @@ Partial Public Class J070211FZ画
         ' In group 18, a fraction below one half, such as "7.2", is shown as "7". The box no
         ' longer holds the decimal part after this check.
         J001118.Text = StrConv(J001118.Text, VbStrConv.Narrow)
-        If IsNumeric(J001118.Text) = False Then
+        If Decimal.TryParse(J001118.Text, Nothing) = False Then
             J001118.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -931,7 +931,7 @@ Partial Public Class J070211FZ画
             J001118.Text = String.Format("{0:###,###,###,##0}", CDec(J001118.Text))
         End If
         J001218.Text = StrConv(J001218.Text, VbStrConv.Narrow)
-        If IsNumeric(J001218.Text) = False Then
+        If Decimal.TryParse(J001218.Text, Nothing) = False Then
             J001218.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -941,7 +941,7 @@ Partial Public Class J070211FZ画
             J001218.Text = String.Format("{0:###,###,###,##0}", CDec(J001218.Text))
         End If
         J001418.Text = StrConv(J001418.Text, VbStrConv.Narrow)
-        If IsNumeric(J001418.Text) = False Then
+        If Decimal.TryParse(J001418.Text, Nothing) = False Then
             J001418.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -951,7 +951,7 @@ Partial Public Class J070211FZ画
             J001418.Text = String.Format("{0:###,###,###,##0}", CDec(J001418.Text))
         End If
         J001518.Text = StrConv(J001518.Text, VbStrConv.Narrow)
-        If IsNumeric(J001518.Text) = False Then
+        If Decimal.TryParse(J001518.Text, Nothing) = False Then
             J001518.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -961,7 +961,7 @@ Partial Public Class J070211FZ画
             J001518.Text = String.Format("{0:###,###,###,##0}", CDec(J001518.Text))
         End If
         J001618.Text = StrConv(J001618.Text, VbStrConv.Narrow)
-        If IsNumeric(J001618.Text) = False Then
+        If Decimal.TryParse(J001618.Text, Nothing) = False Then
             J001618.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -973,7 +973,7 @@ Partial Public Class J070211FZ画
         ' Group 19 comes after ninety fields. Its five boxes are rewritten whether or not an
         ' earlier one failed.
         J001119.Text = StrConv(J001119.Text, VbStrConv.Narrow)
-        If IsNumeric(J001119.Text) = False Then
+        If Decimal.TryParse(J001119.Text, Nothing) = False Then
             J001119.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -983,7 +983,7 @@ Partial Public Class J070211FZ画
             J001119.Text = String.Format("{0:###,###,###,##0}", CDec(J001119.Text))
         End If
         J001219.Text = StrConv(J001219.Text, VbStrConv.Narrow)
-        If IsNumeric(J001219.Text) = False Then
+        If Decimal.TryParse(J001219.Text, Nothing) = False Then
             J001219.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -993,7 +993,7 @@ Partial Public Class J070211FZ画
             J001219.Text = String.Format("{0:###,###,###,##0}", CDec(J001219.Text))
         End If
         J001419.Text = StrConv(J001419.Text, VbStrConv.Narrow)
-        If IsNumeric(J001419.Text) = False Then
+        If Decimal.TryParse(J001419.Text, Nothing) = False Then
             J001419.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1003,7 +1003,7 @@ Partial Public Class J070211FZ画
             J001419.Text = String.Format("{0:###,###,###,##0}", CDec(J001419.Text))
         End If
         J001519.Text = StrConv(J001519.Text, VbStrConv.Narrow)
-        If IsNumeric(J001519.Text) = False Then
+        If Decimal.TryParse(J001519.Text, Nothing) = False Then
             J001519.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1013,7 +1013,7 @@ Partial Public Class J070211FZ画
             J001519.Text = String.Format("{0:###,###,###,##0}", CDec(J001519.Text))
         End If
         J001619.Text = StrConv(J001619.Text, VbStrConv.Narrow)
-        If IsNumeric(J001619.Text) = False Then
+        If Decimal.TryParse(J001619.Text, Nothing) = False Then
             J001619.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1025,7 +1025,7 @@ Partial Public Class J070211FZ画
         ' Group 20 keeps the same field order, which sets the focus order when several boxes in
         ' the group are invalid.
         J001120.Text = StrConv(J001120.Text, VbStrConv.Narrow)
-        If IsNumeric(J001120.Text) = False Then
+        If Decimal.TryParse(J001120.Text, Nothing) = False Then
             J001120.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1035,7 +1035,7 @@ Partial Public Class J070211FZ画
             J001120.Text = String.Format("{0:###,###,###,##0}", CDec(J001120.Text))
         End If
         J001220.Text = StrConv(J001220.Text, VbStrConv.Narrow)
-        If IsNumeric(J001220.Text) = False Then
+        If Decimal.TryParse(J001220.Text, Nothing) = False Then
             J001220.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1045,7 +1045,7 @@ Partial Public Class J070211FZ画
             J001220.Text = String.Format("{0:###,###,###,##0}", CDec(J001220.Text))
         End If
         J001420.Text = StrConv(J001420.Text, VbStrConv.Narrow)
-        If IsNumeric(J001420.Text) = False Then
+        If Decimal.TryParse(J001420.Text, Nothing) = False Then
             J001420.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1055,7 +1055,7 @@ Partial Public Class J070211FZ画
             J001420.Text = String.Format("{0:###,###,###,##0}", CDec(J001420.Text))
         End If
         J001520.Text = StrConv(J001520.Text, VbStrConv.Narrow)
-        If IsNumeric(J001520.Text) = False Then
+        If Decimal.TryParse(J001520.Text, Nothing) = False Then
             J001520.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1065,7 +1065,7 @@ Partial Public Class J070211FZ画
             J001520.Text = String.Format("{0:###,###,###,##0}", CDec(J001520.Text))
         End If
         J001620.Text = StrConv(J001620.Text, VbStrConv.Narrow)
-        If IsNumeric(J001620.Text) = False Then
+        If Decimal.TryParse(J001620.Text, Nothing) = False Then
             J001620.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1077,7 +1077,7 @@ Partial Public Class J070211FZ画
         ' In group 21, a box containing only a separator or symbol is not numeric. It is reset to
         ' "0" and flagged if it is the first failure.
         J001121.Text = StrConv(J001121.Text, VbStrConv.Narrow)
-        If IsNumeric(J001121.Text) = False Then
+        If Decimal.TryParse(J001121.Text, Nothing) = False Then
             J001121.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1087,7 +1087,7 @@ Partial Public Class J070211FZ画
             J001121.Text = String.Format("{0:###,###,###,##0}", CDec(J001121.Text))
         End If
         J001221.Text = StrConv(J001221.Text, VbStrConv.Narrow)
-        If IsNumeric(J001221.Text) = False Then
+        If Decimal.TryParse(J001221.Text, Nothing) = False Then
             J001221.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1097,7 +1097,7 @@ Partial Public Class J070211FZ画
             J001221.Text = String.Format("{0:###,###,###,##0}", CDec(J001221.Text))
         End If
         J001421.Text = StrConv(J001421.Text, VbStrConv.Narrow)
-        If IsNumeric(J001421.Text) = False Then
+        If Decimal.TryParse(J001421.Text, Nothing) = False Then
             J001421.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1107,7 +1107,7 @@ Partial Public Class J070211FZ画
             J001421.Text = String.Format("{0:###,###,###,##0}", CDec(J001421.Text))
         End If
         J001521.Text = StrConv(J001521.Text, VbStrConv.Narrow)
-        If IsNumeric(J001521.Text) = False Then
+        If Decimal.TryParse(J001521.Text, Nothing) = False Then
             J001521.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1117,7 +1117,7 @@ Partial Public Class J070211FZ画
             J001521.Text = String.Format("{0:###,###,###,##0}", CDec(J001521.Text))
         End If
         J001621.Text = StrConv(J001621.Text, VbStrConv.Narrow)
-        If IsNumeric(J001621.Text) = False Then
+        If Decimal.TryParse(J001621.Text, Nothing) = False Then
             J001621.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1128,7 +1128,7 @@ Partial Public Class J070211FZ画
         End If
         ' Group 22 formats negatives with a leading minus, so "-12345" is shown as "-12,345".
         J001122.Text = StrConv(J001122.Text, VbStrConv.Narrow)
-        If IsNumeric(J001122.Text) = False Then
+        If Decimal.TryParse(J001122.Text, Nothing) = False Then
             J001122.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1138,7 +1138,7 @@ Partial Public Class J070211FZ画
             J001122.Text = String.Format("{0:###,###,###,##0}", CDec(J001122.Text))
         End If
         J001222.Text = StrConv(J001222.Text, VbStrConv.Narrow)
-        If IsNumeric(J001222.Text) = False Then
+        If Decimal.TryParse(J001222.Text, Nothing) = False Then
             J001222.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1148,7 +1148,7 @@ Partial Public Class J070211FZ画
             J001222.Text = String.Format("{0:###,###,###,##0}", CDec(J001222.Text))
         End If
         J001422.Text = StrConv(J001422.Text, VbStrConv.Narrow)
-        If IsNumeric(J001422.Text) = False Then
+        If Decimal.TryParse(J001422.Text, Nothing) = False Then
             J001422.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1158,7 +1158,7 @@ Partial Public Class J070211FZ画
             J001422.Text = String.Format("{0:###,###,###,##0}", CDec(J001422.Text))
         End If
         J001522.Text = StrConv(J001522.Text, VbStrConv.Narrow)
-        If IsNumeric(J001522.Text) = False Then
+        If Decimal.TryParse(J001522.Text, Nothing) = False Then
             J001522.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1168,7 +1168,7 @@ Partial Public Class J070211FZ画
             J001522.Text = String.Format("{0:###,###,###,##0}", CDec(J001522.Text))
         End If
         J001622.Text = StrConv(J001622.Text, VbStrConv.Narrow)
-        If IsNumeric(J001622.Text) = False Then
+        If Decimal.TryParse(J001622.Text, Nothing) = False Then
             J001622.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1180,7 +1180,7 @@ Partial Public Class J070211FZ画
         ' For group 23, focus lands here only if all one hundred ten earlier fields passed and
         ' this field fails.
         J001123.Text = StrConv(J001123.Text, VbStrConv.Narrow)
-        If IsNumeric(J001123.Text) = False Then
+        If Decimal.TryParse(J001123.Text, Nothing) = False Then
             J001123.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1190,7 +1190,7 @@ Partial Public Class J070211FZ画
             J001123.Text = String.Format("{0:###,###,###,##0}", CDec(J001123.Text))
         End If
         J001223.Text = StrConv(J001223.Text, VbStrConv.Narrow)
-        If IsNumeric(J001223.Text) = False Then
+        If Decimal.TryParse(J001223.Text, Nothing) = False Then
             J001223.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1200,7 +1200,7 @@ Partial Public Class J070211FZ画
             J001223.Text = String.Format("{0:###,###,###,##0}", CDec(J001223.Text))
         End If
         J001423.Text = StrConv(J001423.Text, VbStrConv.Narrow)
-        If IsNumeric(J001423.Text) = False Then
+        If Decimal.TryParse(J001423.Text, Nothing) = False Then
             J001423.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1210,7 +1210,7 @@ Partial Public Class J070211FZ画
             J001423.Text = String.Format("{0:###,###,###,##0}", CDec(J001423.Text))
         End If
         J001523.Text = StrConv(J001523.Text, VbStrConv.Narrow)
-        If IsNumeric(J001523.Text) = False Then
+        If Decimal.TryParse(J001523.Text, Nothing) = False Then
             J001523.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1220,7 +1220,7 @@ Partial Public Class J070211FZ画
             J001523.Text = String.Format("{0:###,###,###,##0}", CDec(J001523.Text))
         End If
         J001623.Text = StrConv(J001623.Text, VbStrConv.Narrow)
-        If IsNumeric(J001623.Text) = False Then
+        If Decimal.TryParse(J001623.Text, Nothing) = False Then
             J001623.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1232,7 +1232,7 @@ Partial Public Class J070211FZ画
         ' Group 24 narrows before testing, so full-width input is never rejected just for its
         ' width.
         J001124.Text = StrConv(J001124.Text, VbStrConv.Narrow)
-        If IsNumeric(J001124.Text) = False Then
+        If Decimal.TryParse(J001124.Text, Nothing) = False Then
             J001124.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1242,7 +1242,7 @@ Partial Public Class J070211FZ画
             J001124.Text = String.Format("{0:###,###,###,##0}", CDec(J001124.Text))
         End If
         J001224.Text = StrConv(J001224.Text, VbStrConv.Narrow)
-        If IsNumeric(J001224.Text) = False Then
+        If Decimal.TryParse(J001224.Text, Nothing) = False Then
             J001224.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1252,7 +1252,7 @@ Partial Public Class J070211FZ画
             J001224.Text = String.Format("{0:###,###,###,##0}", CDec(J001224.Text))
         End If
         J001424.Text = StrConv(J001424.Text, VbStrConv.Narrow)
-        If IsNumeric(J001424.Text) = False Then
+        If Decimal.TryParse(J001424.Text, Nothing) = False Then
             J001424.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1262,7 +1262,7 @@ Partial Public Class J070211FZ画
             J001424.Text = String.Format("{0:###,###,###,##0}", CDec(J001424.Text))
         End If
         J001524.Text = StrConv(J001524.Text, VbStrConv.Narrow)
-        If IsNumeric(J001524.Text) = False Then
+        If Decimal.TryParse(J001524.Text, Nothing) = False Then
             J001524.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1272,7 +1272,7 @@ Partial Public Class J070211FZ画
             J001524.Text = String.Format("{0:###,###,###,##0}", CDec(J001524.Text))
         End If
         J001624.Text = StrConv(J001624.Text, VbStrConv.Narrow)
-        If IsNumeric(J001624.Text) = False Then
+        If Decimal.TryParse(J001624.Text, Nothing) = False Then
             J001624.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1283,7 +1283,7 @@ Partial Public Class J070211FZ画
         End If
         ' Group 25 follows the same rules. "0" and "0.0" both end up shown as "0".
         J001125.Text = StrConv(J001125.Text, VbStrConv.Narrow)
-        If IsNumeric(J001125.Text) = False Then
+        If Decimal.TryParse(J001125.Text, Nothing) = False Then
             J001125.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1293,7 +1293,7 @@ Partial Public Class J070211FZ画
             J001125.Text = String.Format("{0:###,###,###,##0}", CDec(J001125.Text))
         End If
         J001225.Text = StrConv(J001225.Text, VbStrConv.Narrow)
-        If IsNumeric(J001225.Text) = False Then
+        If Decimal.TryParse(J001225.Text, Nothing) = False Then
             J001225.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1303,7 +1303,7 @@ Partial Public Class J070211FZ画
             J001225.Text = String.Format("{0:###,###,###,##0}", CDec(J001225.Text))
         End If
         J001425.Text = StrConv(J001425.Text, VbStrConv.Narrow)
-        If IsNumeric(J001425.Text) = False Then
+        If Decimal.TryParse(J001425.Text, Nothing) = False Then
             J001425.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1313,7 +1313,7 @@ Partial Public Class J070211FZ画
             J001425.Text = String.Format("{0:###,###,###,##0}", CDec(J001425.Text))
         End If
         J001525.Text = StrConv(J001525.Text, VbStrConv.Narrow)
-        If IsNumeric(J001525.Text) = False Then
+        If Decimal.TryParse(J001525.Text, Nothing) = False Then
             J001525.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1323,7 +1323,7 @@ Partial Public Class J070211FZ画
             J001525.Text = String.Format("{0:###,###,###,##0}", CDec(J001525.Text))
         End If
         J001625.Text = StrConv(J001625.Text, VbStrConv.Narrow)
-        If IsNumeric(J001625.Text) = False Then
+        If Decimal.TryParse(J001625.Text, Nothing) = False Then
             J001625.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1335,7 +1335,7 @@ Partial Public Class J070211FZ画
         ' Group 26 is checked after one hundred twenty-five fields, with the same reset-or-format
         ' outcome for each box.
         J001126.Text = StrConv(J001126.Text, VbStrConv.Narrow)
-        If IsNumeric(J001126.Text) = False Then
+        If Decimal.TryParse(J001126.Text, Nothing) = False Then
             J001126.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1345,7 +1345,7 @@ Partial Public Class J070211FZ画
             J001126.Text = String.Format("{0:###,###,###,##0}", CDec(J001126.Text))
         End If
         J001226.Text = StrConv(J001226.Text, VbStrConv.Narrow)
-        If IsNumeric(J001226.Text) = False Then
+        If Decimal.TryParse(J001226.Text, Nothing) = False Then
             J001226.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1355,7 +1355,7 @@ Partial Public Class J070211FZ画
             J001226.Text = String.Format("{0:###,###,###,##0}", CDec(J001226.Text))
         End If
         J001426.Text = StrConv(J001426.Text, VbStrConv.Narrow)
-        If IsNumeric(J001426.Text) = False Then
+        If Decimal.TryParse(J001426.Text, Nothing) = False Then
             J001426.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1365,7 +1365,7 @@ Partial Public Class J070211FZ画
             J001426.Text = String.Format("{0:###,###,###,##0}", CDec(J001426.Text))
         End If
         J001526.Text = StrConv(J001526.Text, VbStrConv.Narrow)
-        If IsNumeric(J001526.Text) = False Then
+        If Decimal.TryParse(J001526.Text, Nothing) = False Then
             J001526.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1375,7 +1375,7 @@ Partial Public Class J070211FZ画
             J001526.Text = String.Format("{0:###,###,###,##0}", CDec(J001526.Text))
         End If
         J001626.Text = StrConv(J001626.Text, VbStrConv.Narrow)
-        If IsNumeric(J001626.Text) = False Then
+        If Decimal.TryParse(J001626.Text, Nothing) = False Then
             J001626.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1387,7 +1387,7 @@ Partial Public Class J070211FZ画
         ' In group 27, each later failure keeps the first focus target. This group can only supply
         ' the target when every earlier field passed.
         J001127.Text = StrConv(J001127.Text, VbStrConv.Narrow)
-        If IsNumeric(J001127.Text) = False Then
+        If Decimal.TryParse(J001127.Text, Nothing) = False Then
             J001127.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1397,7 +1397,7 @@ Partial Public Class J070211FZ画
             J001127.Text = String.Format("{0:###,###,###,##0}", CDec(J001127.Text))
         End If
         J001227.Text = StrConv(J001227.Text, VbStrConv.Narrow)
-        If IsNumeric(J001227.Text) = False Then
+        If Decimal.TryParse(J001227.Text, Nothing) = False Then
             J001227.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1407,7 +1407,7 @@ Partial Public Class J070211FZ画
             J001227.Text = String.Format("{0:###,###,###,##0}", CDec(J001227.Text))
         End If
         J001427.Text = StrConv(J001427.Text, VbStrConv.Narrow)
-        If IsNumeric(J001427.Text) = False Then
+        If Decimal.TryParse(J001427.Text, Nothing) = False Then
             J001427.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1417,7 +1417,7 @@ Partial Public Class J070211FZ画
             J001427.Text = String.Format("{0:###,###,###,##0}", CDec(J001427.Text))
         End If
         J001527.Text = StrConv(J001527.Text, VbStrConv.Narrow)
-        If IsNumeric(J001527.Text) = False Then
+        If Decimal.TryParse(J001527.Text, Nothing) = False Then
             J001527.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1427,7 +1427,7 @@ Partial Public Class J070211FZ画
             J001527.Text = String.Format("{0:###,###,###,##0}", CDec(J001527.Text))
         End If
         J001627.Text = StrConv(J001627.Text, VbStrConv.Narrow)
-        If IsNumeric(J001627.Text) = False Then
+        If Decimal.TryParse(J001627.Text, Nothing) = False Then
             J001627.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1439,7 +1439,7 @@ Partial Public Class J070211FZ画
         ' Group 28 rewrites valid boxes as whole numbers, so "3000.5" is stored back as text with
         ' no fractional part.
         J001128.Text = StrConv(J001128.Text, VbStrConv.Narrow)
-        If IsNumeric(J001128.Text) = False Then
+        If Decimal.TryParse(J001128.Text, Nothing) = False Then
             J001128.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1449,7 +1449,7 @@ Partial Public Class J070211FZ画
             J001128.Text = String.Format("{0:###,###,###,##0}", CDec(J001128.Text))
         End If
         J001228.Text = StrConv(J001228.Text, VbStrConv.Narrow)
-        If IsNumeric(J001228.Text) = False Then
+        If Decimal.TryParse(J001228.Text, Nothing) = False Then
             J001228.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1459,7 +1459,7 @@ Partial Public Class J070211FZ画
             J001228.Text = String.Format("{0:###,###,###,##0}", CDec(J001228.Text))
         End If
         J001428.Text = StrConv(J001428.Text, VbStrConv.Narrow)
-        If IsNumeric(J001428.Text) = False Then
+        If Decimal.TryParse(J001428.Text, Nothing) = False Then
             J001428.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1469,7 +1469,7 @@ Partial Public Class J070211FZ画
             J001428.Text = String.Format("{0:###,###,###,##0}", CDec(J001428.Text))
         End If
         J001528.Text = StrConv(J001528.Text, VbStrConv.Narrow)
-        If IsNumeric(J001528.Text) = False Then
+        If Decimal.TryParse(J001528.Text, Nothing) = False Then
             J001528.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1479,7 +1479,7 @@ Partial Public Class J070211FZ画
             J001528.Text = String.Format("{0:###,###,###,##0}", CDec(J001528.Text))
         End If
         J001628.Text = StrConv(J001628.Text, VbStrConv.Narrow)
-        If IsNumeric(J001628.Text) = False Then
+        If Decimal.TryParse(J001628.Text, Nothing) = False Then
             J001628.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1491,7 +1491,7 @@ Partial Public Class J070211FZ画
         ' Group 29 is the second to last group with a J0016 field. It uses the same order J0011,
         ' J0012, J0014, J0015, J0016.
         J001129.Text = StrConv(J001129.Text, VbStrConv.Narrow)
-        If IsNumeric(J001129.Text) = False Then
+        If Decimal.TryParse(J001129.Text, Nothing) = False Then
             J001129.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1501,7 +1501,7 @@ Partial Public Class J070211FZ画
             J001129.Text = String.Format("{0:###,###,###,##0}", CDec(J001129.Text))
         End If
         J001229.Text = StrConv(J001229.Text, VbStrConv.Narrow)
-        If IsNumeric(J001229.Text) = False Then
+        If Decimal.TryParse(J001229.Text, Nothing) = False Then
             J001229.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1511,7 +1511,7 @@ Partial Public Class J070211FZ画
             J001229.Text = String.Format("{0:###,###,###,##0}", CDec(J001229.Text))
         End If
         J001429.Text = StrConv(J001429.Text, VbStrConv.Narrow)
-        If IsNumeric(J001429.Text) = False Then
+        If Decimal.TryParse(J001429.Text, Nothing) = False Then
             J001429.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1521,7 +1521,7 @@ Partial Public Class J070211FZ画
             J001429.Text = String.Format("{0:###,###,###,##0}", CDec(J001429.Text))
         End If
         J001529.Text = StrConv(J001529.Text, VbStrConv.Narrow)
-        If IsNumeric(J001529.Text) = False Then
+        If Decimal.TryParse(J001529.Text, Nothing) = False Then
             J001529.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1531,7 +1531,7 @@ Partial Public Class J070211FZ画
             J001529.Text = String.Format("{0:###,###,###,##0}", CDec(J001529.Text))
         End If
         J001629.Text = StrConv(J001629.Text, VbStrConv.Narrow)
-        If IsNumeric(J001629.Text) = False Then
+        If Decimal.TryParse(J001629.Text, Nothing) = False Then
             J001629.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1543,7 +1543,7 @@ Partial Public Class J070211FZ画
         ' Group 30 is the last group that includes a J0016 field. From the next group on, each
         ' group has four fields.
         J001130.Text = StrConv(J001130.Text, VbStrConv.Narrow)
-        If IsNumeric(J001130.Text) = False Then
+        If Decimal.TryParse(J001130.Text, Nothing) = False Then
             J001130.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1553,7 +1553,7 @@ Partial Public Class J070211FZ画
             J001130.Text = String.Format("{0:###,###,###,##0}", CDec(J001130.Text))
         End If
         J001230.Text = StrConv(J001230.Text, VbStrConv.Narrow)
-        If IsNumeric(J001230.Text) = False Then
+        If Decimal.TryParse(J001230.Text, Nothing) = False Then
             J001230.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1563,7 +1563,7 @@ Partial Public Class J070211FZ画
             J001230.Text = String.Format("{0:###,###,###,##0}", CDec(J001230.Text))
         End If
         J001430.Text = StrConv(J001430.Text, VbStrConv.Narrow)
-        If IsNumeric(J001430.Text) = False Then
+        If Decimal.TryParse(J001430.Text, Nothing) = False Then
             J001430.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1573,7 +1573,7 @@ Partial Public Class J070211FZ画
             J001430.Text = String.Format("{0:###,###,###,##0}", CDec(J001430.Text))
         End If
         J001530.Text = StrConv(J001530.Text, VbStrConv.Narrow)
-        If IsNumeric(J001530.Text) = False Then
+        If Decimal.TryParse(J001530.Text, Nothing) = False Then
             J001530.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1584,7 +1584,7 @@ Partial Public Class J070211FZ画
         End If
         ' J001630 is the last J0016 field checked. After it, the order continues with J001131.
         J001630.Text = StrConv(J001630.Text, VbStrConv.Narrow)
-        If IsNumeric(J001630.Text) = False Then
+        If Decimal.TryParse(J001630.Text, Nothing) = False Then
             J001630.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1596,7 +1596,7 @@ Partial Public Class J070211FZ画
         ' From group 31 to group 60, each group checks four fields in the order J0011, J0012,
         ' J0014, J0015.
         J001131.Text = StrConv(J001131.Text, VbStrConv.Narrow)
-        If IsNumeric(J001131.Text) = False Then
+        If Decimal.TryParse(J001131.Text, Nothing) = False Then
             J001131.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1606,7 +1606,7 @@ Partial Public Class J070211FZ画
             J001131.Text = String.Format("{0:###,###,###,##0}", CDec(J001131.Text))
         End If
         J001231.Text = StrConv(J001231.Text, VbStrConv.Narrow)
-        If IsNumeric(J001231.Text) = False Then
+        If Decimal.TryParse(J001231.Text, Nothing) = False Then
             J001231.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1616,7 +1616,7 @@ Partial Public Class J070211FZ画
             J001231.Text = String.Format("{0:###,###,###,##0}", CDec(J001231.Text))
         End If
         J001431.Text = StrConv(J001431.Text, VbStrConv.Narrow)
-        If IsNumeric(J001431.Text) = False Then
+        If Decimal.TryParse(J001431.Text, Nothing) = False Then
             J001431.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1626,7 +1626,7 @@ Partial Public Class J070211FZ画
             J001431.Text = String.Format("{0:###,###,###,##0}", CDec(J001431.Text))
         End If
         J001531.Text = StrConv(J001531.Text, VbStrConv.Narrow)
-        If IsNumeric(J001531.Text) = False Then
+        If Decimal.TryParse(J001531.Text, Nothing) = False Then
             J001531.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1638,7 +1638,7 @@ Partial Public Class J070211FZ画
         ' Group 32 is reached after all one hundred fifty-four earlier fields. A failure here
         ' takes focus only if none of them failed.
         J001132.Text = StrConv(J001132.Text, VbStrConv.Narrow)
-        If IsNumeric(J001132.Text) = False Then
+        If Decimal.TryParse(J001132.Text, Nothing) = False Then
             J001132.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1648,7 +1648,7 @@ Partial Public Class J070211FZ画
             J001132.Text = String.Format("{0:###,###,###,##0}", CDec(J001132.Text))
         End If
         J001232.Text = StrConv(J001232.Text, VbStrConv.Narrow)
-        If IsNumeric(J001232.Text) = False Then
+        If Decimal.TryParse(J001232.Text, Nothing) = False Then
             J001232.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1658,7 +1658,7 @@ Partial Public Class J070211FZ画
             J001232.Text = String.Format("{0:###,###,###,##0}", CDec(J001232.Text))
         End If
         J001432.Text = StrConv(J001432.Text, VbStrConv.Narrow)
-        If IsNumeric(J001432.Text) = False Then
+        If Decimal.TryParse(J001432.Text, Nothing) = False Then
             J001432.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1668,7 +1668,7 @@ Partial Public Class J070211FZ画
             J001432.Text = String.Format("{0:###,###,###,##0}", CDec(J001432.Text))
         End If
         J001532.Text = StrConv(J001532.Text, VbStrConv.Narrow)
-        If IsNumeric(J001532.Text) = False Then
+        If Decimal.TryParse(J001532.Text, Nothing) = False Then
             J001532.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1680,7 +1680,7 @@ Partial Public Class J070211FZ画
         ' Group 33 follows the same four-field order. Full-width "９９" is narrowed and shown as
         ' "99".
         J001133.Text = StrConv(J001133.Text, VbStrConv.Narrow)
-        If IsNumeric(J001133.Text) = False Then
+        If Decimal.TryParse(J001133.Text, Nothing) = False Then
             J001133.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1690,7 +1690,7 @@ Partial Public Class J070211FZ画
             J001133.Text = String.Format("{0:###,###,###,##0}", CDec(J001133.Text))
         End If
         J001233.Text = StrConv(J001233.Text, VbStrConv.Narrow)
-        If IsNumeric(J001233.Text) = False Then
+        If Decimal.TryParse(J001233.Text, Nothing) = False Then
             J001233.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1700,7 +1700,7 @@ Partial Public Class J070211FZ画
             J001233.Text = String.Format("{0:###,###,###,##0}", CDec(J001233.Text))
         End If
         J001433.Text = StrConv(J001433.Text, VbStrConv.Narrow)
-        If IsNumeric(J001433.Text) = False Then
+        If Decimal.TryParse(J001433.Text, Nothing) = False Then
             J001433.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1710,7 +1710,7 @@ Partial Public Class J070211FZ画
             J001433.Text = String.Format("{0:###,###,###,##0}", CDec(J001433.Text))
         End If
         J001533.Text = StrConv(J001533.Text, VbStrConv.Narrow)
-        If IsNumeric(J001533.Text) = False Then
+        If Decimal.TryParse(J001533.Text, Nothing) = False Then
             J001533.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1722,7 +1722,7 @@ Partial Public Class J070211FZ画
         ' In group 34, a blank box is reset to "0" and counts toward the single warning shown at
         ' the end.
         J001134.Text = StrConv(J001134.Text, VbStrConv.Narrow)
-        If IsNumeric(J001134.Text) = False Then
+        If Decimal.TryParse(J001134.Text, Nothing) = False Then
             J001134.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1732,7 +1732,7 @@ Partial Public Class J070211FZ画
             J001134.Text = String.Format("{0:###,###,###,##0}", CDec(J001134.Text))
         End If
         J001234.Text = StrConv(J001234.Text, VbStrConv.Narrow)
-        If IsNumeric(J001234.Text) = False Then
+        If Decimal.TryParse(J001234.Text, Nothing) = False Then
             J001234.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1742,7 +1742,7 @@ Partial Public Class J070211FZ画
             J001234.Text = String.Format("{0:###,###,###,##0}", CDec(J001234.Text))
         End If
         J001434.Text = StrConv(J001434.Text, VbStrConv.Narrow)
-        If IsNumeric(J001434.Text) = False Then
+        If Decimal.TryParse(J001434.Text, Nothing) = False Then
             J001434.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1752,7 +1752,7 @@ Partial Public Class J070211FZ画
             J001434.Text = String.Format("{0:###,###,###,##0}", CDec(J001434.Text))
         End If
         J001534.Text = StrConv(J001534.Text, VbStrConv.Narrow)
-        If IsNumeric(J001534.Text) = False Then
+        If Decimal.TryParse(J001534.Text, Nothing) = False Then
             J001534.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1763,7 +1763,7 @@ Partial Public Class J070211FZ画
         End If
         ' Group 35 rounds any fraction when formatting. For example, "45.9" is shown as "46".
         J001135.Text = StrConv(J001135.Text, VbStrConv.Narrow)
-        If IsNumeric(J001135.Text) = False Then
+        If Decimal.TryParse(J001135.Text, Nothing) = False Then
             J001135.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1773,7 +1773,7 @@ Partial Public Class J070211FZ画
             J001135.Text = String.Format("{0:###,###,###,##0}", CDec(J001135.Text))
         End If
         J001235.Text = StrConv(J001235.Text, VbStrConv.Narrow)
-        If IsNumeric(J001235.Text) = False Then
+        If Decimal.TryParse(J001235.Text, Nothing) = False Then
             J001235.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1783,7 +1783,7 @@ Partial Public Class J070211FZ画
             J001235.Text = String.Format("{0:###,###,###,##0}", CDec(J001235.Text))
         End If
         J001435.Text = StrConv(J001435.Text, VbStrConv.Narrow)
-        If IsNumeric(J001435.Text) = False Then
+        If Decimal.TryParse(J001435.Text, Nothing) = False Then
             J001435.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1793,7 +1793,7 @@ Partial Public Class J070211FZ画
             J001435.Text = String.Format("{0:###,###,###,##0}", CDec(J001435.Text))
         End If
         J001535.Text = StrConv(J001535.Text, VbStrConv.Narrow)
-        If IsNumeric(J001535.Text) = False Then
+        If Decimal.TryParse(J001535.Text, Nothing) = False Then
             J001535.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1805,7 +1805,7 @@ Partial Public Class J070211FZ画
         ' Group 36 keeps rewriting every box even after a failure, so the grid is fully normalised
         ' when False is returned.
         J001136.Text = StrConv(J001136.Text, VbStrConv.Narrow)
-        If IsNumeric(J001136.Text) = False Then
+        If Decimal.TryParse(J001136.Text, Nothing) = False Then
             J001136.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1815,7 +1815,7 @@ Partial Public Class J070211FZ画
             J001136.Text = String.Format("{0:###,###,###,##0}", CDec(J001136.Text))
         End If
         J001236.Text = StrConv(J001236.Text, VbStrConv.Narrow)
-        If IsNumeric(J001236.Text) = False Then
+        If Decimal.TryParse(J001236.Text, Nothing) = False Then
             J001236.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1825,7 +1825,7 @@ Partial Public Class J070211FZ画
             J001236.Text = String.Format("{0:###,###,###,##0}", CDec(J001236.Text))
         End If
         J001436.Text = StrConv(J001436.Text, VbStrConv.Narrow)
-        If IsNumeric(J001436.Text) = False Then
+        If Decimal.TryParse(J001436.Text, Nothing) = False Then
             J001436.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1835,7 +1835,7 @@ Partial Public Class J070211FZ画
             J001436.Text = String.Format("{0:###,###,###,##0}", CDec(J001436.Text))
         End If
         J001536.Text = StrConv(J001536.Text, VbStrConv.Narrow)
-        If IsNumeric(J001536.Text) = False Then
+        If Decimal.TryParse(J001536.Text, Nothing) = False Then
             J001536.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1847,7 +1847,7 @@ Partial Public Class J070211FZ画
         ' In group 37, text from an earlier pass such as "10,000" parses back to 10000 and is
         ' rewritten as "10,000".
         J001137.Text = StrConv(J001137.Text, VbStrConv.Narrow)
-        If IsNumeric(J001137.Text) = False Then
+        If Decimal.TryParse(J001137.Text, Nothing) = False Then
             J001137.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1857,7 +1857,7 @@ Partial Public Class J070211FZ画
             J001137.Text = String.Format("{0:###,###,###,##0}", CDec(J001137.Text))
         End If
         J001237.Text = StrConv(J001237.Text, VbStrConv.Narrow)
-        If IsNumeric(J001237.Text) = False Then
+        If Decimal.TryParse(J001237.Text, Nothing) = False Then
             J001237.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1867,7 +1867,7 @@ Partial Public Class J070211FZ画
             J001237.Text = String.Format("{0:###,###,###,##0}", CDec(J001237.Text))
         End If
         J001437.Text = StrConv(J001437.Text, VbStrConv.Narrow)
-        If IsNumeric(J001437.Text) = False Then
+        If Decimal.TryParse(J001437.Text, Nothing) = False Then
             J001437.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1877,7 +1877,7 @@ Partial Public Class J070211FZ画
             J001437.Text = String.Format("{0:###,###,###,##0}", CDec(J001437.Text))
         End If
         J001537.Text = StrConv(J001537.Text, VbStrConv.Narrow)
-        If IsNumeric(J001537.Text) = False Then
+        If Decimal.TryParse(J001537.Text, Nothing) = False Then
             J001537.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1889,7 +1889,7 @@ Partial Public Class J070211FZ画
         ' Group 38 follows the same four-field order. Focus can come here only if every field
         ' checked before it passed.
         J001138.Text = StrConv(J001138.Text, VbStrConv.Narrow)
-        If IsNumeric(J001138.Text) = False Then
+        If Decimal.TryParse(J001138.Text, Nothing) = False Then
             J001138.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1899,7 +1899,7 @@ Partial Public Class J070211FZ画
             J001138.Text = String.Format("{0:###,###,###,##0}", CDec(J001138.Text))
         End If
         J001238.Text = StrConv(J001238.Text, VbStrConv.Narrow)
-        If IsNumeric(J001238.Text) = False Then
+        If Decimal.TryParse(J001238.Text, Nothing) = False Then
             J001238.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1909,7 +1909,7 @@ Partial Public Class J070211FZ画
             J001238.Text = String.Format("{0:###,###,###,##0}", CDec(J001238.Text))
         End If
         J001438.Text = StrConv(J001438.Text, VbStrConv.Narrow)
-        If IsNumeric(J001438.Text) = False Then
+        If Decimal.TryParse(J001438.Text, Nothing) = False Then
             J001438.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1919,7 +1919,7 @@ Partial Public Class J070211FZ画
             J001438.Text = String.Format("{0:###,###,###,##0}", CDec(J001438.Text))
         End If
         J001538.Text = StrConv(J001538.Text, VbStrConv.Narrow)
-        If IsNumeric(J001538.Text) = False Then
+        If Decimal.TryParse(J001538.Text, Nothing) = False Then
             J001538.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1931,7 +1931,7 @@ Partial Public Class J070211FZ画
         ' In group 39, non-numeric text is replaced, not kept. The user's original entry in a
         ' failing box is lost once it becomes "0".
         J001139.Text = StrConv(J001139.Text, VbStrConv.Narrow)
-        If IsNumeric(J001139.Text) = False Then
+        If Decimal.TryParse(J001139.Text, Nothing) = False Then
             J001139.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1941,7 +1941,7 @@ Partial Public Class J070211FZ画
             J001139.Text = String.Format("{0:###,###,###,##0}", CDec(J001139.Text))
         End If
         J001239.Text = StrConv(J001239.Text, VbStrConv.Narrow)
-        If IsNumeric(J001239.Text) = False Then
+        If Decimal.TryParse(J001239.Text, Nothing) = False Then
             J001239.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1951,7 +1951,7 @@ Partial Public Class J070211FZ画
             J001239.Text = String.Format("{0:###,###,###,##0}", CDec(J001239.Text))
         End If
         J001439.Text = StrConv(J001439.Text, VbStrConv.Narrow)
-        If IsNumeric(J001439.Text) = False Then
+        If Decimal.TryParse(J001439.Text, Nothing) = False Then
             J001439.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1961,7 +1961,7 @@ Partial Public Class J070211FZ画
             J001439.Text = String.Format("{0:###,###,###,##0}", CDec(J001439.Text))
         End If
         J001539.Text = StrConv(J001539.Text, VbStrConv.Narrow)
-        If IsNumeric(J001539.Text) = False Then
+        If Decimal.TryParse(J001539.Text, Nothing) = False Then
             J001539.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1972,7 +1972,7 @@ Partial Public Class J070211FZ画
         End If
         ' Group 40 uses the same steps. Negative "-7.8" is shown as "-8".
         J001140.Text = StrConv(J001140.Text, VbStrConv.Narrow)
-        If IsNumeric(J001140.Text) = False Then
+        If Decimal.TryParse(J001140.Text, Nothing) = False Then
             J001140.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1982,7 +1982,7 @@ Partial Public Class J070211FZ画
             J001140.Text = String.Format("{0:###,###,###,##0}", CDec(J001140.Text))
         End If
         J001240.Text = StrConv(J001240.Text, VbStrConv.Narrow)
-        If IsNumeric(J001240.Text) = False Then
+        If Decimal.TryParse(J001240.Text, Nothing) = False Then
             J001240.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -1992,7 +1992,7 @@ Partial Public Class J070211FZ画
             J001240.Text = String.Format("{0:###,###,###,##0}", CDec(J001240.Text))
         End If
         J001440.Text = StrConv(J001440.Text, VbStrConv.Narrow)
-        If IsNumeric(J001440.Text) = False Then
+        If Decimal.TryParse(J001440.Text, Nothing) = False Then
             J001440.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2002,7 +2002,7 @@ Partial Public Class J070211FZ画
             J001440.Text = String.Format("{0:###,###,###,##0}", CDec(J001440.Text))
         End If
         J001540.Text = StrConv(J001540.Text, VbStrConv.Narrow)
-        If IsNumeric(J001540.Text) = False Then
+        If Decimal.TryParse(J001540.Text, Nothing) = False Then
             J001540.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2014,7 +2014,7 @@ Partial Public Class J070211FZ画
         ' Group 41 is checked after two hundred fourteen fields. Its four boxes follow the
         ' reset-or-format rule independently of earlier results.
         J001141.Text = StrConv(J001141.Text, VbStrConv.Narrow)
-        If IsNumeric(J001141.Text) = False Then
+        If Decimal.TryParse(J001141.Text, Nothing) = False Then
             J001141.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2024,7 +2024,7 @@ Partial Public Class J070211FZ画
             J001141.Text = String.Format("{0:###,###,###,##0}", CDec(J001141.Text))
         End If
         J001241.Text = StrConv(J001241.Text, VbStrConv.Narrow)
-        If IsNumeric(J001241.Text) = False Then
+        If Decimal.TryParse(J001241.Text, Nothing) = False Then
             J001241.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2034,7 +2034,7 @@ Partial Public Class J070211FZ画
             J001241.Text = String.Format("{0:###,###,###,##0}", CDec(J001241.Text))
         End If
         J001441.Text = StrConv(J001441.Text, VbStrConv.Narrow)
-        If IsNumeric(J001441.Text) = False Then
+        If Decimal.TryParse(J001441.Text, Nothing) = False Then
             J001441.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2044,7 +2044,7 @@ Partial Public Class J070211FZ画
             J001441.Text = String.Format("{0:###,###,###,##0}", CDec(J001441.Text))
         End If
         J001541.Text = StrConv(J001541.Text, VbStrConv.Narrow)
-        If IsNumeric(J001541.Text) = False Then
+        If Decimal.TryParse(J001541.Text, Nothing) = False Then
             J001541.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2056,7 +2056,7 @@ Partial Public Class J070211FZ画
         ' In group 42, narrowing runs even on boxes that later fail, though a failing box ends as
         ' "0" either way.
         J001142.Text = StrConv(J001142.Text, VbStrConv.Narrow)
-        If IsNumeric(J001142.Text) = False Then
+        If Decimal.TryParse(J001142.Text, Nothing) = False Then
             J001142.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2066,7 +2066,7 @@ Partial Public Class J070211FZ画
             J001142.Text = String.Format("{0:###,###,###,##0}", CDec(J001142.Text))
         End If
         J001242.Text = StrConv(J001242.Text, VbStrConv.Narrow)
-        If IsNumeric(J001242.Text) = False Then
+        If Decimal.TryParse(J001242.Text, Nothing) = False Then
             J001242.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2076,7 +2076,7 @@ Partial Public Class J070211FZ画
             J001242.Text = String.Format("{0:###,###,###,##0}", CDec(J001242.Text))
         End If
         J001442.Text = StrConv(J001442.Text, VbStrConv.Narrow)
-        If IsNumeric(J001442.Text) = False Then
+        If Decimal.TryParse(J001442.Text, Nothing) = False Then
             J001442.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2086,7 +2086,7 @@ Partial Public Class J070211FZ画
             J001442.Text = String.Format("{0:###,###,###,##0}", CDec(J001442.Text))
         End If
         J001542.Text = StrConv(J001542.Text, VbStrConv.Narrow)
-        If IsNumeric(J001542.Text) = False Then
+        If Decimal.TryParse(J001542.Text, Nothing) = False Then
             J001542.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2098,7 +2098,7 @@ Partial Public Class J070211FZ画
         ' Group 43 follows the same four-field order, which is also the order in which this group
         ' can claim focus.
         J001143.Text = StrConv(J001143.Text, VbStrConv.Narrow)
-        If IsNumeric(J001143.Text) = False Then
+        If Decimal.TryParse(J001143.Text, Nothing) = False Then
             J001143.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2108,7 +2108,7 @@ Partial Public Class J070211FZ画
             J001143.Text = String.Format("{0:###,###,###,##0}", CDec(J001143.Text))
         End If
         J001243.Text = StrConv(J001243.Text, VbStrConv.Narrow)
-        If IsNumeric(J001243.Text) = False Then
+        If Decimal.TryParse(J001243.Text, Nothing) = False Then
             J001243.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2118,7 +2118,7 @@ Partial Public Class J070211FZ画
             J001243.Text = String.Format("{0:###,###,###,##0}", CDec(J001243.Text))
         End If
         J001443.Text = StrConv(J001443.Text, VbStrConv.Narrow)
-        If IsNumeric(J001443.Text) = False Then
+        If Decimal.TryParse(J001443.Text, Nothing) = False Then
             J001443.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2128,7 +2128,7 @@ Partial Public Class J070211FZ画
             J001443.Text = String.Format("{0:###,###,###,##0}", CDec(J001443.Text))
         End If
         J001543.Text = StrConv(J001543.Text, VbStrConv.Narrow)
-        If IsNumeric(J001543.Text) = False Then
+        If Decimal.TryParse(J001543.Text, Nothing) = False Then
             J001543.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2139,7 +2139,7 @@ Partial Public Class J070211FZ画
         End If
         ' In group 44, a zero-valued entry like "000" is shown as "0".
         J001144.Text = StrConv(J001144.Text, VbStrConv.Narrow)
-        If IsNumeric(J001144.Text) = False Then
+        If Decimal.TryParse(J001144.Text, Nothing) = False Then
             J001144.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2149,7 +2149,7 @@ Partial Public Class J070211FZ画
             J001144.Text = String.Format("{0:###,###,###,##0}", CDec(J001144.Text))
         End If
         J001244.Text = StrConv(J001244.Text, VbStrConv.Narrow)
-        If IsNumeric(J001244.Text) = False Then
+        If Decimal.TryParse(J001244.Text, Nothing) = False Then
             J001244.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2159,7 +2159,7 @@ Partial Public Class J070211FZ画
             J001244.Text = String.Format("{0:###,###,###,##0}", CDec(J001244.Text))
         End If
         J001444.Text = StrConv(J001444.Text, VbStrConv.Narrow)
-        If IsNumeric(J001444.Text) = False Then
+        If Decimal.TryParse(J001444.Text, Nothing) = False Then
             J001444.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2169,7 +2169,7 @@ Partial Public Class J070211FZ画
             J001444.Text = String.Format("{0:###,###,###,##0}", CDec(J001444.Text))
         End If
         J001544.Text = StrConv(J001544.Text, VbStrConv.Narrow)
-        If IsNumeric(J001544.Text) = False Then
+        If Decimal.TryParse(J001544.Text, Nothing) = False Then
             J001544.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2181,7 +2181,7 @@ Partial Public Class J070211FZ画
         ' Group 45 uses the same rule. Only the first failure across the whole grid sets the focus
         ' target, and later ones here only reset.
         J001145.Text = StrConv(J001145.Text, VbStrConv.Narrow)
-        If IsNumeric(J001145.Text) = False Then
+        If Decimal.TryParse(J001145.Text, Nothing) = False Then
             J001145.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2191,7 +2191,7 @@ Partial Public Class J070211FZ画
             J001145.Text = String.Format("{0:###,###,###,##0}", CDec(J001145.Text))
         End If
         J001245.Text = StrConv(J001245.Text, VbStrConv.Narrow)
-        If IsNumeric(J001245.Text) = False Then
+        If Decimal.TryParse(J001245.Text, Nothing) = False Then
             J001245.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2201,7 +2201,7 @@ Partial Public Class J070211FZ画
             J001245.Text = String.Format("{0:###,###,###,##0}", CDec(J001245.Text))
         End If
         J001445.Text = StrConv(J001445.Text, VbStrConv.Narrow)
-        If IsNumeric(J001445.Text) = False Then
+        If Decimal.TryParse(J001445.Text, Nothing) = False Then
             J001445.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2211,7 +2211,7 @@ Partial Public Class J070211FZ画
             J001445.Text = String.Format("{0:###,###,###,##0}", CDec(J001445.Text))
         End If
         J001545.Text = StrConv(J001545.Text, VbStrConv.Narrow)
-        If IsNumeric(J001545.Text) = False Then
+        If Decimal.TryParse(J001545.Text, Nothing) = False Then
             J001545.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2222,7 +2222,7 @@ Partial Public Class J070211FZ画
         End If
         ' In group 46, a long valid value such as "5000000" is shown as "5,000,000".
         J001146.Text = StrConv(J001146.Text, VbStrConv.Narrow)
-        If IsNumeric(J001146.Text) = False Then
+        If Decimal.TryParse(J001146.Text, Nothing) = False Then
             J001146.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2232,7 +2232,7 @@ Partial Public Class J070211FZ画
             J001146.Text = String.Format("{0:###,###,###,##0}", CDec(J001146.Text))
         End If
         J001246.Text = StrConv(J001246.Text, VbStrConv.Narrow)
-        If IsNumeric(J001246.Text) = False Then
+        If Decimal.TryParse(J001246.Text, Nothing) = False Then
             J001246.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2242,7 +2242,7 @@ Partial Public Class J070211FZ画
             J001246.Text = String.Format("{0:###,###,###,##0}", CDec(J001246.Text))
         End If
         J001446.Text = StrConv(J001446.Text, VbStrConv.Narrow)
-        If IsNumeric(J001446.Text) = False Then
+        If Decimal.TryParse(J001446.Text, Nothing) = False Then
             J001446.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2252,7 +2252,7 @@ Partial Public Class J070211FZ画
             J001446.Text = String.Format("{0:###,###,###,##0}", CDec(J001446.Text))
         End If
         J001546.Text = StrConv(J001546.Text, VbStrConv.Narrow)
-        If IsNumeric(J001546.Text) = False Then
+        If Decimal.TryParse(J001546.Text, Nothing) = False Then
             J001546.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2263,7 +2263,7 @@ Partial Public Class J070211FZ画
         End If
         ' Group 47 is checked in full whatever happened before. All fields are always visited.
         J001147.Text = StrConv(J001147.Text, VbStrConv.Narrow)
-        If IsNumeric(J001147.Text) = False Then
+        If Decimal.TryParse(J001147.Text, Nothing) = False Then
             J001147.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2273,7 +2273,7 @@ Partial Public Class J070211FZ画
             J001147.Text = String.Format("{0:###,###,###,##0}", CDec(J001147.Text))
         End If
         J001247.Text = StrConv(J001247.Text, VbStrConv.Narrow)
-        If IsNumeric(J001247.Text) = False Then
+        If Decimal.TryParse(J001247.Text, Nothing) = False Then
             J001247.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2283,7 +2283,7 @@ Partial Public Class J070211FZ画
             J001247.Text = String.Format("{0:###,###,###,##0}", CDec(J001247.Text))
         End If
         J001447.Text = StrConv(J001447.Text, VbStrConv.Narrow)
-        If IsNumeric(J001447.Text) = False Then
+        If Decimal.TryParse(J001447.Text, Nothing) = False Then
             J001447.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2293,7 +2293,7 @@ Partial Public Class J070211FZ画
             J001447.Text = String.Format("{0:###,###,###,##0}", CDec(J001447.Text))
         End If
         J001547.Text = StrConv(J001547.Text, VbStrConv.Narrow)
-        If IsNumeric(J001547.Text) = False Then
+        If Decimal.TryParse(J001547.Text, Nothing) = False Then
             J001547.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2305,7 +2305,7 @@ Partial Public Class J070211FZ画
         ' In group 48, full-width digits mixed with half-width ones, such as "１2３", are narrowed
         ' to "123" and pass.
         J001148.Text = StrConv(J001148.Text, VbStrConv.Narrow)
-        If IsNumeric(J001148.Text) = False Then
+        If Decimal.TryParse(J001148.Text, Nothing) = False Then
             J001148.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2315,7 +2315,7 @@ Partial Public Class J070211FZ画
             J001148.Text = String.Format("{0:###,###,###,##0}", CDec(J001148.Text))
         End If
         J001248.Text = StrConv(J001248.Text, VbStrConv.Narrow)
-        If IsNumeric(J001248.Text) = False Then
+        If Decimal.TryParse(J001248.Text, Nothing) = False Then
             J001248.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2325,7 +2325,7 @@ Partial Public Class J070211FZ画
             J001248.Text = String.Format("{0:###,###,###,##0}", CDec(J001248.Text))
         End If
         J001448.Text = StrConv(J001448.Text, VbStrConv.Narrow)
-        If IsNumeric(J001448.Text) = False Then
+        If Decimal.TryParse(J001448.Text, Nothing) = False Then
             J001448.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2335,7 +2335,7 @@ Partial Public Class J070211FZ画
             J001448.Text = String.Format("{0:###,###,###,##0}", CDec(J001448.Text))
         End If
         J001548.Text = StrConv(J001548.Text, VbStrConv.Narrow)
-        If IsNumeric(J001548.Text) = False Then
+        If Decimal.TryParse(J001548.Text, Nothing) = False Then
             J001548.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2347,7 +2347,7 @@ Partial Public Class J070211FZ画
         ' Group 49 follows the same four-field order. Focus reaches it only when all earlier
         ' fields passed and one of these fails.
         J001149.Text = StrConv(J001149.Text, VbStrConv.Narrow)
-        If IsNumeric(J001149.Text) = False Then
+        If Decimal.TryParse(J001149.Text, Nothing) = False Then
             J001149.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2357,7 +2357,7 @@ Partial Public Class J070211FZ画
             J001149.Text = String.Format("{0:###,###,###,##0}", CDec(J001149.Text))
         End If
         J001249.Text = StrConv(J001249.Text, VbStrConv.Narrow)
-        If IsNumeric(J001249.Text) = False Then
+        If Decimal.TryParse(J001249.Text, Nothing) = False Then
             J001249.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2367,7 +2367,7 @@ Partial Public Class J070211FZ画
             J001249.Text = String.Format("{0:###,###,###,##0}", CDec(J001249.Text))
         End If
         J001449.Text = StrConv(J001449.Text, VbStrConv.Narrow)
-        If IsNumeric(J001449.Text) = False Then
+        If Decimal.TryParse(J001449.Text, Nothing) = False Then
             J001449.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2377,7 +2377,7 @@ Partial Public Class J070211FZ画
             J001449.Text = String.Format("{0:###,###,###,##0}", CDec(J001449.Text))
         End If
         J001549.Text = StrConv(J001549.Text, VbStrConv.Narrow)
-        If IsNumeric(J001549.Text) = False Then
+        If Decimal.TryParse(J001549.Text, Nothing) = False Then
             J001549.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2389,7 +2389,7 @@ Partial Public Class J070211FZ画
         ' In group 50, the fraction is dropped from the displayed value. For example, "800.3" is
         ' shown as "800".
         J001150.Text = StrConv(J001150.Text, VbStrConv.Narrow)
-        If IsNumeric(J001150.Text) = False Then
+        If Decimal.TryParse(J001150.Text, Nothing) = False Then
             J001150.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2399,7 +2399,7 @@ Partial Public Class J070211FZ画
             J001150.Text = String.Format("{0:###,###,###,##0}", CDec(J001150.Text))
         End If
         J001250.Text = StrConv(J001250.Text, VbStrConv.Narrow)
-        If IsNumeric(J001250.Text) = False Then
+        If Decimal.TryParse(J001250.Text, Nothing) = False Then
             J001250.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2409,7 +2409,7 @@ Partial Public Class J070211FZ画
             J001250.Text = String.Format("{0:###,###,###,##0}", CDec(J001250.Text))
         End If
         J001450.Text = StrConv(J001450.Text, VbStrConv.Narrow)
-        If IsNumeric(J001450.Text) = False Then
+        If Decimal.TryParse(J001450.Text, Nothing) = False Then
             J001450.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2419,7 +2419,7 @@ Partial Public Class J070211FZ画
             J001450.Text = String.Format("{0:###,###,###,##0}", CDec(J001450.Text))
         End If
         J001550.Text = StrConv(J001550.Text, VbStrConv.Narrow)
-        If IsNumeric(J001550.Text) = False Then
+        If Decimal.TryParse(J001550.Text, Nothing) = False Then
             J001550.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2431,7 +2431,7 @@ Partial Public Class J070211FZ画
         ' Group 51 is reached after two hundred fifty-four fields. Each of its boxes is rewritten
         ' before the final result is decided.
         J001151.Text = StrConv(J001151.Text, VbStrConv.Narrow)
-        If IsNumeric(J001151.Text) = False Then
+        If Decimal.TryParse(J001151.Text, Nothing) = False Then
             J001151.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2441,7 +2441,7 @@ Partial Public Class J070211FZ画
             J001151.Text = String.Format("{0:###,###,###,##0}", CDec(J001151.Text))
         End If
         J001251.Text = StrConv(J001251.Text, VbStrConv.Narrow)
-        If IsNumeric(J001251.Text) = False Then
+        If Decimal.TryParse(J001251.Text, Nothing) = False Then
             J001251.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2451,7 +2451,7 @@ Partial Public Class J070211FZ画
             J001251.Text = String.Format("{0:###,###,###,##0}", CDec(J001251.Text))
         End If
         J001451.Text = StrConv(J001451.Text, VbStrConv.Narrow)
-        If IsNumeric(J001451.Text) = False Then
+        If Decimal.TryParse(J001451.Text, Nothing) = False Then
             J001451.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2461,7 +2461,7 @@ Partial Public Class J070211FZ画
             J001451.Text = String.Format("{0:###,###,###,##0}", CDec(J001451.Text))
         End If
         J001551.Text = StrConv(J001551.Text, VbStrConv.Narrow)
-        If IsNumeric(J001551.Text) = False Then
+        If Decimal.TryParse(J001551.Text, Nothing) = False Then
             J001551.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2473,7 +2473,7 @@ Partial Public Class J070211FZ画
         ' In group 52, a failing box shows "0" immediately. The warning and focus come only after
         ' the last field is checked.
         J001152.Text = StrConv(J001152.Text, VbStrConv.Narrow)
-        If IsNumeric(J001152.Text) = False Then
+        If Decimal.TryParse(J001152.Text, Nothing) = False Then
             J001152.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2483,7 +2483,7 @@ Partial Public Class J070211FZ画
             J001152.Text = String.Format("{0:###,###,###,##0}", CDec(J001152.Text))
         End If
         J001252.Text = StrConv(J001252.Text, VbStrConv.Narrow)
-        If IsNumeric(J001252.Text) = False Then
+        If Decimal.TryParse(J001252.Text, Nothing) = False Then
             J001252.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2493,7 +2493,7 @@ Partial Public Class J070211FZ画
             J001252.Text = String.Format("{0:###,###,###,##0}", CDec(J001252.Text))
         End If
         J001452.Text = StrConv(J001452.Text, VbStrConv.Narrow)
-        If IsNumeric(J001452.Text) = False Then
+        If Decimal.TryParse(J001452.Text, Nothing) = False Then
             J001452.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2503,7 +2503,7 @@ Partial Public Class J070211FZ画
             J001452.Text = String.Format("{0:###,###,###,##0}", CDec(J001452.Text))
         End If
         J001552.Text = StrConv(J001552.Text, VbStrConv.Narrow)
-        If IsNumeric(J001552.Text) = False Then
+        If Decimal.TryParse(J001552.Text, Nothing) = False Then
             J001552.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2514,7 +2514,7 @@ Partial Public Class J070211FZ画
         End If
         ' Group 53 uses the same steps. Grouped input "1,234,567" keeps the same value and layout.
         J001153.Text = StrConv(J001153.Text, VbStrConv.Narrow)
-        If IsNumeric(J001153.Text) = False Then
+        If Decimal.TryParse(J001153.Text, Nothing) = False Then
             J001153.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2524,7 +2524,7 @@ Partial Public Class J070211FZ画
             J001153.Text = String.Format("{0:###,###,###,##0}", CDec(J001153.Text))
         End If
         J001253.Text = StrConv(J001253.Text, VbStrConv.Narrow)
-        If IsNumeric(J001253.Text) = False Then
+        If Decimal.TryParse(J001253.Text, Nothing) = False Then
             J001253.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2534,7 +2534,7 @@ Partial Public Class J070211FZ画
             J001253.Text = String.Format("{0:###,###,###,##0}", CDec(J001253.Text))
         End If
         J001453.Text = StrConv(J001453.Text, VbStrConv.Narrow)
-        If IsNumeric(J001453.Text) = False Then
+        If Decimal.TryParse(J001453.Text, Nothing) = False Then
             J001453.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2544,7 +2544,7 @@ Partial Public Class J070211FZ画
             J001453.Text = String.Format("{0:###,###,###,##0}", CDec(J001453.Text))
         End If
         J001553.Text = StrConv(J001553.Text, VbStrConv.Narrow)
-        If IsNumeric(J001553.Text) = False Then
+        If Decimal.TryParse(J001553.Text, Nothing) = False Then
             J001553.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2556,7 +2556,7 @@ Partial Public Class J070211FZ画
         ' In group 54, a blank entry is not treated as zero. It fails, so the function returns
         ' False even though the box ends as "0".
         J001154.Text = StrConv(J001154.Text, VbStrConv.Narrow)
-        If IsNumeric(J001154.Text) = False Then
+        If Decimal.TryParse(J001154.Text, Nothing) = False Then
             J001154.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2566,7 +2566,7 @@ Partial Public Class J070211FZ画
             J001154.Text = String.Format("{0:###,###,###,##0}", CDec(J001154.Text))
         End If
         J001254.Text = StrConv(J001254.Text, VbStrConv.Narrow)
-        If IsNumeric(J001254.Text) = False Then
+        If Decimal.TryParse(J001254.Text, Nothing) = False Then
             J001254.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2576,7 +2576,7 @@ Partial Public Class J070211FZ画
             J001254.Text = String.Format("{0:###,###,###,##0}", CDec(J001254.Text))
         End If
         J001454.Text = StrConv(J001454.Text, VbStrConv.Narrow)
-        If IsNumeric(J001454.Text) = False Then
+        If Decimal.TryParse(J001454.Text, Nothing) = False Then
             J001454.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2586,7 +2586,7 @@ Partial Public Class J070211FZ画
             J001454.Text = String.Format("{0:###,###,###,##0}", CDec(J001454.Text))
         End If
         J001554.Text = StrConv(J001554.Text, VbStrConv.Narrow)
-        If IsNumeric(J001554.Text) = False Then
+        If Decimal.TryParse(J001554.Text, Nothing) = False Then
             J001554.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2598,7 +2598,7 @@ Partial Public Class J070211FZ画
         ' Group 55 follows the same four-field order, which decides the focus order within the
         ' group.
         J001155.Text = StrConv(J001155.Text, VbStrConv.Narrow)
-        If IsNumeric(J001155.Text) = False Then
+        If Decimal.TryParse(J001155.Text, Nothing) = False Then
             J001155.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2608,7 +2608,7 @@ Partial Public Class J070211FZ画
             J001155.Text = String.Format("{0:###,###,###,##0}", CDec(J001155.Text))
         End If
         J001255.Text = StrConv(J001255.Text, VbStrConv.Narrow)
-        If IsNumeric(J001255.Text) = False Then
+        If Decimal.TryParse(J001255.Text, Nothing) = False Then
             J001255.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2618,7 +2618,7 @@ Partial Public Class J070211FZ画
             J001255.Text = String.Format("{0:###,###,###,##0}", CDec(J001255.Text))
         End If
         J001455.Text = StrConv(J001455.Text, VbStrConv.Narrow)
-        If IsNumeric(J001455.Text) = False Then
+        If Decimal.TryParse(J001455.Text, Nothing) = False Then
             J001455.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2628,7 +2628,7 @@ Partial Public Class J070211FZ画
             J001455.Text = String.Format("{0:###,###,###,##0}", CDec(J001455.Text))
         End If
         J001555.Text = StrConv(J001555.Text, VbStrConv.Narrow)
-        If IsNumeric(J001555.Text) = False Then
+        If Decimal.TryParse(J001555.Text, Nothing) = False Then
             J001555.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2640,7 +2640,7 @@ Partial Public Class J070211FZ画
         ' In group 56, a later failure cannot replace an earlier focus target. This box is only
         ' the target when nothing failed before it.
         J001156.Text = StrConv(J001156.Text, VbStrConv.Narrow)
-        If IsNumeric(J001156.Text) = False Then
+        If Decimal.TryParse(J001156.Text, Nothing) = False Then
             J001156.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2650,7 +2650,7 @@ Partial Public Class J070211FZ画
             J001156.Text = String.Format("{0:###,###,###,##0}", CDec(J001156.Text))
         End If
         J001256.Text = StrConv(J001256.Text, VbStrConv.Narrow)
-        If IsNumeric(J001256.Text) = False Then
+        If Decimal.TryParse(J001256.Text, Nothing) = False Then
             J001256.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2660,7 +2660,7 @@ Partial Public Class J070211FZ画
             J001256.Text = String.Format("{0:###,###,###,##0}", CDec(J001256.Text))
         End If
         J001456.Text = StrConv(J001456.Text, VbStrConv.Narrow)
-        If IsNumeric(J001456.Text) = False Then
+        If Decimal.TryParse(J001456.Text, Nothing) = False Then
             J001456.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2670,7 +2670,7 @@ Partial Public Class J070211FZ画
             J001456.Text = String.Format("{0:###,###,###,##0}", CDec(J001456.Text))
         End If
         J001556.Text = StrConv(J001556.Text, VbStrConv.Narrow)
-        If IsNumeric(J001556.Text) = False Then
+        If Decimal.TryParse(J001556.Text, Nothing) = False Then
             J001556.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2682,7 +2682,7 @@ Partial Public Class J070211FZ画
         ' Group 57 formats with the current culture's separator. Under a culture using commas,
         ' "60000" is shown as "60,000".
         J001157.Text = StrConv(J001157.Text, VbStrConv.Narrow)
-        If IsNumeric(J001157.Text) = False Then
+        If Decimal.TryParse(J001157.Text, Nothing) = False Then
             J001157.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2692,7 +2692,7 @@ Partial Public Class J070211FZ画
             J001157.Text = String.Format("{0:###,###,###,##0}", CDec(J001157.Text))
         End If
         J001257.Text = StrConv(J001257.Text, VbStrConv.Narrow)
-        If IsNumeric(J001257.Text) = False Then
+        If Decimal.TryParse(J001257.Text, Nothing) = False Then
             J001257.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2702,7 +2702,7 @@ Partial Public Class J070211FZ画
             J001257.Text = String.Format("{0:###,###,###,##0}", CDec(J001257.Text))
         End If
         J001457.Text = StrConv(J001457.Text, VbStrConv.Narrow)
-        If IsNumeric(J001457.Text) = False Then
+        If Decimal.TryParse(J001457.Text, Nothing) = False Then
             J001457.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2712,7 +2712,7 @@ Partial Public Class J070211FZ画
             J001457.Text = String.Format("{0:###,###,###,##0}", CDec(J001457.Text))
         End If
         J001557.Text = StrConv(J001557.Text, VbStrConv.Narrow)
-        If IsNumeric(J001557.Text) = False Then
+        If Decimal.TryParse(J001557.Text, Nothing) = False Then
             J001557.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2723,7 +2723,7 @@ Partial Public Class J070211FZ画
         End If
         ' In group 58, each box is narrowed, tested and rewritten, just like the first group.
         J001158.Text = StrConv(J001158.Text, VbStrConv.Narrow)
-        If IsNumeric(J001158.Text) = False Then
+        If Decimal.TryParse(J001158.Text, Nothing) = False Then
             J001158.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2733,7 +2733,7 @@ Partial Public Class J070211FZ画
             J001158.Text = String.Format("{0:###,###,###,##0}", CDec(J001158.Text))
         End If
         J001258.Text = StrConv(J001258.Text, VbStrConv.Narrow)
-        If IsNumeric(J001258.Text) = False Then
+        If Decimal.TryParse(J001258.Text, Nothing) = False Then
             J001258.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2743,7 +2743,7 @@ Partial Public Class J070211FZ画
             J001258.Text = String.Format("{0:###,###,###,##0}", CDec(J001258.Text))
         End If
         J001458.Text = StrConv(J001458.Text, VbStrConv.Narrow)
-        If IsNumeric(J001458.Text) = False Then
+        If Decimal.TryParse(J001458.Text, Nothing) = False Then
             J001458.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2753,7 +2753,7 @@ Partial Public Class J070211FZ画
             J001458.Text = String.Format("{0:###,###,###,##0}", CDec(J001458.Text))
         End If
         J001558.Text = StrConv(J001558.Text, VbStrConv.Narrow)
-        If IsNumeric(J001558.Text) = False Then
+        If Decimal.TryParse(J001558.Text, Nothing) = False Then
             J001558.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2765,7 +2765,7 @@ Partial Public Class J070211FZ画
         ' Group 59 is the second to last group. A failure here takes focus only if all previous
         ' fields were numeric.
         J001159.Text = StrConv(J001159.Text, VbStrConv.Narrow)
-        If IsNumeric(J001159.Text) = False Then
+        If Decimal.TryParse(J001159.Text, Nothing) = False Then
             J001159.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2775,7 +2775,7 @@ Partial Public Class J070211FZ画
             J001159.Text = String.Format("{0:###,###,###,##0}", CDec(J001159.Text))
         End If
         J001259.Text = StrConv(J001259.Text, VbStrConv.Narrow)
-        If IsNumeric(J001259.Text) = False Then
+        If Decimal.TryParse(J001259.Text, Nothing) = False Then
             J001259.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2785,7 +2785,7 @@ Partial Public Class J070211FZ画
             J001259.Text = String.Format("{0:###,###,###,##0}", CDec(J001259.Text))
         End If
         J001459.Text = StrConv(J001459.Text, VbStrConv.Narrow)
-        If IsNumeric(J001459.Text) = False Then
+        If Decimal.TryParse(J001459.Text, Nothing) = False Then
             J001459.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2795,7 +2795,7 @@ Partial Public Class J070211FZ画
             J001459.Text = String.Format("{0:###,###,###,##0}", CDec(J001459.Text))
         End If
         J001559.Text = StrConv(J001559.Text, VbStrConv.Narrow)
-        If IsNumeric(J001559.Text) = False Then
+        If Decimal.TryParse(J001559.Text, Nothing) = False Then
             J001559.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2807,7 +2807,7 @@ Partial Public Class J070211FZ画
         ' Group 60 is the last group checked. J001560 is the final field, so its failure takes
         ' focus only when every other field passed.
         J001160.Text = StrConv(J001160.Text, VbStrConv.Narrow)
-        If IsNumeric(J001160.Text) = False Then
+        If Decimal.TryParse(J001160.Text, Nothing) = False Then
             J001160.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2817,7 +2817,7 @@ Partial Public Class J070211FZ画
             J001160.Text = String.Format("{0:###,###,###,##0}", CDec(J001160.Text))
         End If
         J001260.Text = StrConv(J001260.Text, VbStrConv.Narrow)
-        If IsNumeric(J001260.Text) = False Then
+        If Decimal.TryParse(J001260.Text, Nothing) = False Then
             J001260.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2827,7 +2827,7 @@ Partial Public Class J070211FZ画
             J001260.Text = String.Format("{0:###,###,###,##0}", CDec(J001260.Text))
         End If
         J001460.Text = StrConv(J001460.Text, VbStrConv.Narrow)
-        If IsNumeric(J001460.Text) = False Then
+        If Decimal.TryParse(J001460.Text, Nothing) = False Then
             J001460.Text = 0
             If blnEerr = False Then
                 blnEerr = True
@@ -2837,7 +2837,7 @@ Partial Public Class J070211FZ画
             J001460.Text = String.Format("{0:###,###,###,##0}", CDec(J001460.Text))
         End If
         J001560.Text = StrConv(J001560.Text, VbStrConv.Narrow)
-        If IsNumeric(J001560.Text) = False Then
+        If Decimal.TryParse(J001560.Text, Nothing) = False Then
             J001560.Text = 0
             If blnEerr = False Then
                 blnEerr = True

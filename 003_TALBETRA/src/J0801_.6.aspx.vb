@@ -17,8 +17,8 @@ Partial Public Class J0801画
         J0011.Text = StrConv(J0011.Text, VbStrConv.Narrow)
         ' The narrow conversion above turns full-width digits, commas and signs typed through an
         ' IME into half-width ones, so "１２３４" is tested as "1234". An empty or blank box fails
-        ' IsNumeric, so leaving a field empty counts as an error and it becomes 0.
-        If Not IsNumeric(J0011.Text) Then
+        ' Decimal.TryParse, so leaving a field empty counts as an error and it becomes 0.
+        If Not Decimal.TryParse(J0011.Text, Nothing) Then
             ' The Integer 0 is turned into the text "0", and the user's entry is thrown away.
             ' Anything read from this box later sees 0, not the rejected input.
             J0011.Text = 0
@@ -35,7 +35,7 @@ Partial Public Class J0801画
             ' "1,234" and 1234567 as "1,234,567". The final 0 in the pattern makes a zero show as
             ' "0", not as an empty box. The # count does not limit length, so larger values still
             ' print every digit. A minus sign is kept: -5000 shows as "-5,000". The separator
-            ' comes from the current culture. The result still has its commas, and both IsNumeric
+            ' comes from the current culture. The result still has its commas, and both Decimal.TryParse
             ' and Decimal.Parse accept them, so a box that was formatted here passes again on the
             ' next check.
             J0011.Text = String.Format("{0:###,###,###,##0}", CDec(J0011.Text))
@@ -44,7 +44,7 @@ Partial Public Class J0801画
         J0012.Text = StrConv(J0012.Text, VbStrConv.Narrow)
         ' Same steps as J0011. Each block must name the same box in all five places, or one box's
         ' text ends up in another.
-        If Not IsNumeric(J0012.Text) Then
+        If Not Decimal.TryParse(J0012.Text, Nothing) Then
             J0012.Text = 0
             '初期カーソル設定
             If f_err = False Then
@@ -58,7 +58,7 @@ Partial Public Class J0801画
         End If
         '入金計　金額チェック
         J0015.Text = StrConv(J0015.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0015.Text) Then
+        If Not Decimal.TryParse(J0015.Text, Nothing) Then
             J0015.Text = 0
             '初期カーソル設定
             If f_err = False Then
@@ -70,7 +70,7 @@ Partial Public Class J0801画
         End If
         '入金計　金額チェック
         J0016.Text = StrConv(J0016.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0016.Text) Then
+        If Not Decimal.TryParse(J0016.Text, Nothing) Then
             J0016.Text = 0
             '初期カーソル設定
             If f_err = False Then
@@ -82,7 +82,7 @@ Partial Public Class J0801画
         End If
         '入金計　金額チェック
         J0017.Text = StrConv(J0017.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0017.Text) Then
+        If Not Decimal.TryParse(J0017.Text, Nothing) Then
             J0017.Text = 0
             '初期カーソル設定
             If f_err = False Then
@@ -94,7 +94,7 @@ Partial Public Class J0801画
         End If
         '入金計　金額チェック
         J0031.Text = StrConv(J0031.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0031.Text) Then
+        If Not Decimal.TryParse(J0031.Text, Nothing) Then
             J0031.Text = 0
             '初期カーソル設定
             If f_err = False Then
@@ -107,7 +107,7 @@ Partial Public Class J0801画
         '入金計　金額チェック
         J0032.Text = StrConv(J0032.Text, VbStrConv.Narrow)
         ' The J003x group repeats the J001x steps. Only the box names change.
-        If Not IsNumeric(J0032.Text) Then
+        If Not Decimal.TryParse(J0032.Text, Nothing) Then
             J0032.Text = 0
             '初期カーソル設定
             If f_err = False Then
@@ -119,7 +119,7 @@ Partial Public Class J0801画
         End If
         '入金計　金額チェック
         J0035.Text = StrConv(J0035.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0035.Text) Then
+        If Not Decimal.TryParse(J0035.Text, Nothing) Then
             J0035.Text = 0
             '初期カーソル設定
             If f_err = False Then
@@ -131,7 +131,7 @@ Partial Public Class J0801画
         End If
         '入金計　金額チェック
         J0036.Text = StrConv(J0036.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0036.Text) Then
+        If Not Decimal.TryParse(J0036.Text, Nothing) Then
             J0036.Text = 0
             '初期カーソル設定
             If f_err = False Then
@@ -143,7 +143,7 @@ Partial Public Class J0801画
         End If
         '入金計　金額チェック
         J0037.Text = StrConv(J0037.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0037.Text) Then
+        If Not Decimal.TryParse(J0037.Text, Nothing) Then
             J0037.Text = 0
             '初期カーソル設定
             If f_err = False Then
@@ -155,7 +155,7 @@ Partial Public Class J0801画
         End If
         '入金計　金額チェック
         J0051.Text = StrConv(J0051.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0051.Text) Then
+        If Not Decimal.TryParse(J0051.Text, Nothing) Then
             J0051.Text = 0
             '初期カーソル設定
             If f_err = False Then
@@ -168,7 +168,7 @@ Partial Public Class J0801画
         '入金計　金額チェック
         J0052.Text = StrConv(J0052.Text, VbStrConv.Narrow)
         ' The J005x group follows the same rules, including the first-failure-only focus rule.
-        If Not IsNumeric(J0052.Text) Then
+        If Not Decimal.TryParse(J0052.Text, Nothing) Then
             J0052.Text = 0
             '初期カーソル設定
             If f_err = False Then
@@ -180,7 +180,7 @@ Partial Public Class J0801画
         End If
         '入金計　金額チェック
         J0055.Text = StrConv(J0055.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0055.Text) Then
+        If Not Decimal.TryParse(J0055.Text, Nothing) Then
             J0055.Text = 0
             '初期カーソル設定
             If f_err = False Then
@@ -192,7 +192,7 @@ Partial Public Class J0801画
         End If
         '入金計　金額チェック
         J0056.Text = StrConv(J0056.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0056.Text) Then
+        If Not Decimal.TryParse(J0056.Text, Nothing) Then
             J0056.Text = 0
             '初期カーソル設定
             If f_err = False Then
@@ -204,7 +204,7 @@ Partial Public Class J0801画
         End If
         '入金計　金額チェック
         J0057.Text = StrConv(J0057.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0057.Text) Then
+        If Not Decimal.TryParse(J0057.Text, Nothing) Then
             J0057.Text = 0
             '初期カーソル設定
             If f_err = False Then
@@ -216,7 +216,7 @@ Partial Public Class J0801画
         End If
         '入金計　金額チェック
         J0071.Text = StrConv(J0071.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0071.Text) Then
+        If Not Decimal.TryParse(J0071.Text, Nothing) Then
             J0071.Text = 0
             '初期カーソル設定
             If f_err = False Then
@@ -230,7 +230,7 @@ Partial Public Class J0801画
         J0072.Text = StrConv(J0072.Text, VbStrConv.Narrow)
         ' From here on some groups have four boxes instead of five, such as J0071, J0072, J0075
         ' and J0076. The set of blocks must stay in step with the declared fields above.
-        If Not IsNumeric(J0072.Text) Then
+        If Not Decimal.TryParse(J0072.Text, Nothing) Then
             J0072.Text = 0
             '初期カーソル設定
             If f_err = False Then
@@ -242,7 +242,7 @@ Partial Public Class J0801画
         End If
         '入金計　金額チェック
         J0075.Text = StrConv(J0075.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0075.Text) Then
+        If Not Decimal.TryParse(J0075.Text, Nothing) Then
             J0075.Text = 0
             '初期カーソル設定
             If f_err = False Then
@@ -254,7 +254,7 @@ Partial Public Class J0801画
         End If
         '入金計　金額チェック
         J0076.Text = StrConv(J0076.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0076.Text) Then
+        If Not Decimal.TryParse(J0076.Text, Nothing) Then
             J0076.Text = 0
             '初期カーソル設定
             If f_err = False Then
@@ -266,7 +266,7 @@ Partial Public Class J0801画
         End If
         '入金計　金額チェック
         J0091.Text = StrConv(J0091.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0091.Text) Then
+        If Not Decimal.TryParse(J0091.Text, Nothing) Then
             J0091.Text = 0
             '初期カーソル設定
             If f_err = False Then
@@ -278,7 +278,7 @@ Partial Public Class J0801画
         End If
         '入金計　金額チェック
         J0092.Text = StrConv(J0092.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0092.Text) Then
+        If Not Decimal.TryParse(J0092.Text, Nothing) Then
             J0092.Text = 0
             '初期カーソル設定
             If f_err = False Then
@@ -290,7 +290,7 @@ Partial Public Class J0801画
         End If
         '入金計　金額チェック
         J0095.Text = StrConv(J0095.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0095.Text) Then
+        If Not Decimal.TryParse(J0095.Text, Nothing) Then
             J0095.Text = 0
             '初期カーソル設定
             If f_err = False Then
@@ -302,7 +302,7 @@ Partial Public Class J0801画
         End If
         '入金計　金額チェック
         J0096.Text = StrConv(J0096.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0096.Text) Then
+        If Not Decimal.TryParse(J0096.Text, Nothing) Then
             J0096.Text = 0
             '初期カーソル設定
             If f_err = False Then
@@ -314,7 +314,7 @@ Partial Public Class J0801画
         End If
         '入金計　金額チェック
         J0111.Text = StrConv(J0111.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0111.Text) Then
+        If Not Decimal.TryParse(J0111.Text, Nothing) Then
             J0111.Text = 0
             '初期カーソル設定
             If f_err = False Then
@@ -326,7 +326,7 @@ Partial Public Class J0801画
         End If
         '入金計　金額チェック
         J0112.Text = StrConv(J0112.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0112.Text) Then
+        If Not Decimal.TryParse(J0112.Text, Nothing) Then
             J0112.Text = 0
             '初期カーソル設定
             If f_err = False Then
@@ -338,7 +338,7 @@ Partial Public Class J0801画
         End If
         '入金計　金額チェック
         J0115.Text = StrConv(J0115.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0115.Text) Then
+        If Not Decimal.TryParse(J0115.Text, Nothing) Then
             J0115.Text = 0
             '初期カーソル設定
             If f_err = False Then
@@ -350,7 +350,7 @@ Partial Public Class J0801画
         End If
         '入金計　金額チェック
         J0116.Text = StrConv(J0116.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0116.Text) Then
+        If Not Decimal.TryParse(J0116.Text, Nothing) Then
             J0116.Text = 0
             '初期カーソル設定
             If f_err = False Then
@@ -362,7 +362,7 @@ Partial Public Class J0801画
         End If
         '入金計　金額チェック
         J0131.Text = StrConv(J0131.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0131.Text) Then
+        If Not Decimal.TryParse(J0131.Text, Nothing) Then
             J0131.Text = 0
             '初期カーソル設定
             If f_err = False Then
@@ -374,7 +374,7 @@ Partial Public Class J0801画
         End If
         '入金計　金額チェック
         J0132.Text = StrConv(J0132.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0132.Text) Then
+        If Not Decimal.TryParse(J0132.Text, Nothing) Then
             J0132.Text = 0
             '初期カーソル設定
             If f_err = False Then
@@ -386,7 +386,7 @@ Partial Public Class J0801画
         End If
         '入金計　金額チェック
         J0135.Text = StrConv(J0135.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0135.Text) Then
+        If Not Decimal.TryParse(J0135.Text, Nothing) Then
             J0135.Text = 0
             '初期カーソル設定
             If f_err = False Then
@@ -398,7 +398,7 @@ Partial Public Class J0801画
         End If
         '入金計　金額チェック
         J0136.Text = StrConv(J0136.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0136.Text) Then
+        If Not Decimal.TryParse(J0136.Text, Nothing) Then
             J0136.Text = 0
             '初期カーソル設定
             If f_err = False Then
@@ -410,7 +410,7 @@ Partial Public Class J0801画
         End If
         '入金計　金額チェック
         J0137.Text = StrConv(J0137.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0137.Text) Then
+        If Not Decimal.TryParse(J0137.Text, Nothing) Then
             J0137.Text = 0
             '初期カーソル設定
             If f_err = False Then
@@ -423,7 +423,7 @@ Partial Public Class J0801画
         '入金計　金額チェック
         J0141.Text = StrConv(J0141.Text, VbStrConv.Narrow)
         ' The J014x group comes before J016x here, so a bad J0141 wins the focus over a bad J0161.
-        If Not IsNumeric(J0141.Text) Then
+        If Not Decimal.TryParse(J0141.Text, Nothing) Then
             J0141.Text = 0
             '初期カーソル設定
             If f_err = False Then
@@ -435,7 +435,7 @@ Partial Public Class J0801画
         End If
         '入金計　金額チェック
         J0142.Text = StrConv(J0142.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0142.Text) Then
+        If Not Decimal.TryParse(J0142.Text, Nothing) Then
             J0142.Text = 0
             '初期カーソル設定
             If f_err = False Then
@@ -447,7 +447,7 @@ Partial Public Class J0801画
         End If
         '入金計　金額チェック
         J0145.Text = StrConv(J0145.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0145.Text) Then
+        If Not Decimal.TryParse(J0145.Text, Nothing) Then
             J0145.Text = 0
             '初期カーソル設定
             If f_err = False Then
@@ -459,7 +459,7 @@ Partial Public Class J0801画
         End If
         '入金計　金額チェック
         J0146.Text = StrConv(J0146.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0146.Text) Then
+        If Not Decimal.TryParse(J0146.Text, Nothing) Then
             J0146.Text = 0
             '初期カーソル設定
             If f_err = False Then
@@ -471,7 +471,7 @@ Partial Public Class J0801画
         End If
         '入金計　金額チェック
         J0147.Text = StrConv(J0147.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0147.Text) Then
+        If Not Decimal.TryParse(J0147.Text, Nothing) Then
             J0147.Text = 0
             '初期カーソル設定
             If f_err = False Then
@@ -483,7 +483,7 @@ Partial Public Class J0801画
         End If
         '入金計　金額チェック
         J0161.Text = StrConv(J0161.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0161.Text) Then
+        If Not Decimal.TryParse(J0161.Text, Nothing) Then
             J0161.Text = 0
             '初期カーソル設定
             If f_err = False Then
@@ -495,7 +495,7 @@ Partial Public Class J0801画
         End If
         '入金計　金額チェック
         J0162.Text = StrConv(J0162.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0162.Text) Then
+        If Not Decimal.TryParse(J0162.Text, Nothing) Then
             J0162.Text = 0
             '初期カーソル設定
             If f_err = False Then
@@ -507,7 +507,7 @@ Partial Public Class J0801画
         End If
         '入金計　金額チェック
         J0165.Text = StrConv(J0165.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0165.Text) Then
+        If Not Decimal.TryParse(J0165.Text, Nothing) Then
             J0165.Text = 0
             '初期カーソル設定
             If f_err = False Then
@@ -519,7 +519,7 @@ Partial Public Class J0801画
         End If
         '入金計　金額チェック
         J0166.Text = StrConv(J0166.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0166.Text) Then
+        If Not Decimal.TryParse(J0166.Text, Nothing) Then
             J0166.Text = 0
             '初期カーソル設定
             If f_err = False Then
@@ -531,7 +531,7 @@ Partial Public Class J0801画
         End If
         '入金計　金額チェック
         J0167.Text = StrConv(J0167.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0167.Text) Then
+        If Not Decimal.TryParse(J0167.Text, Nothing) Then
             J0167.Text = 0
             '初期カーソル設定
             If f_err = False Then
@@ -543,7 +543,7 @@ Partial Public Class J0801画
         End If
         '入金計　金額チェック
         J0171.Text = StrConv(J0171.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0171.Text) Then
+        If Not Decimal.TryParse(J0171.Text, Nothing) Then
             J0171.Text = 0
             '初期カーソル設定
             If f_err = False Then
@@ -555,7 +555,7 @@ Partial Public Class J0801画
         End If
         '入金計　金額チェック
         J0172.Text = StrConv(J0172.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0172.Text) Then
+        If Not Decimal.TryParse(J0172.Text, Nothing) Then
             J0172.Text = 0
             '初期カーソル設定
             If f_err = False Then
@@ -567,7 +567,7 @@ Partial Public Class J0801画
         End If
         '入金計　金額チェック
         J0175.Text = StrConv(J0175.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0175.Text) Then
+        If Not Decimal.TryParse(J0175.Text, Nothing) Then
             J0175.Text = 0
             '初期カーソル設定
             If f_err = False Then
@@ -579,7 +579,7 @@ Partial Public Class J0801画
         End If
         '入金計　金額チェック
         J0176.Text = StrConv(J0176.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0176.Text) Then
+        If Not Decimal.TryParse(J0176.Text, Nothing) Then
             J0176.Text = 0
             '初期カーソル設定
             If f_err = False Then
@@ -592,7 +592,7 @@ Partial Public Class J0801画
         '入金計　金額チェック
         J0177.Text = StrConv(J0177.Text, VbStrConv.Narrow)
         ' Last box checked. If only this box is bad, the cursor is sent here.
-        If Not IsNumeric(J0177.Text) Then
+        If Not Decimal.TryParse(J0177.Text, Nothing) Then
             J0177.Text = 0
             '初期カーソル設定
             If f_err = False Then

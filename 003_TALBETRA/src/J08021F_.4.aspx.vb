@@ -25,15 +25,15 @@ Partial Public Class J08021F画
         ' failures never replace it because they find mErrFlg already True.
         Dim mFocusObj As TextBox = Nothing
         ' Full-width digits, signs, commas, periods and spaces become half-width here, e.g. "１２３４"
-        ' becomes "1234". This step must come before IsNumeric and Decimal.Parse, which only ever
+        ' becomes "1234". This step must come before Decimal.TryParse and Decimal.Parse, which only ever
         ' see the converted text. The converted text is written back, so the box shows half-width
         ' characters even if it then fails.
         J001101.Text = StrConv(J001101.Text, vbNarrow)
-        ' A blank box fails, because IsNumeric("") is False, so an empty entry is reset to 0 and
-        ' counted as an error like any other non-number. IsNumeric accepts group separators, so a
+        ' A blank box fails, because Decimal.TryParse("") is False, so an empty entry is reset to 0 and
+        ' counted as an error like any other non-number. Decimal.TryParse accepts group separators, so a
         ' value already formatted by an earlier call, such as "1,234,567", passes again. This lets
         ' the check run on every postback without the user retyping.
-        If Not IsNumeric(J001101.Text) Then
+        If Not Decimal.TryParse(J001101.Text, Nothing) Then
             ' The integer 0 is converted to the text "0". The user's entry is discarded, so after
             ' the message the box shows 0 rather than what was typed.
             J001101.Text = 0
@@ -58,7 +58,7 @@ Partial Public Class J08021F画
         ' Every following block repeats the same four steps for one box: convert, test, then reset
         ' or format. A box that has no block here is neither checked nor formatted.
         J001201.Text = StrConv(J001201.Text, vbNarrow)
-        If Not IsNumeric(J001201.Text) Then
+        If Not Decimal.TryParse(J001201.Text, Nothing) Then
             J001201.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -68,7 +68,7 @@ Partial Public Class J08021F画
             J001201.Text = String.Format("{0:###,###,###,##0}", CDec(J001201.Text))
         End If
         J001401.Text = StrConv(J001401.Text, vbNarrow)
-        If Not IsNumeric(J001401.Text) Then
+        If Not Decimal.TryParse(J001401.Text, Nothing) Then
             J001401.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -78,7 +78,7 @@ Partial Public Class J08021F画
             J001401.Text = String.Format("{0:###,###,###,##0}", CDec(J001401.Text))
         End If
         J001501.Text = StrConv(J001501.Text, vbNarrow)
-        If Not IsNumeric(J001501.Text) Then
+        If Not Decimal.TryParse(J001501.Text, Nothing) Then
             J001501.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -88,7 +88,7 @@ Partial Public Class J08021F画
             J001501.Text = String.Format("{0:###,###,###,##0}", CDec(J001501.Text))
         End If
         J001601.Text = StrConv(J001601.Text, vbNarrow)
-        If Not IsNumeric(J001601.Text) Then
+        If Not Decimal.TryParse(J001601.Text, Nothing) Then
             J001601.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -102,7 +102,7 @@ Partial Public Class J08021F画
         ' receives focus when several fail, so inserting a new block earlier changes that
         ' priority.
         J001102.Text = StrConv(J001102.Text, vbNarrow)
-        If Not IsNumeric(J001102.Text) Then
+        If Not Decimal.TryParse(J001102.Text, Nothing) Then
             J001102.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -112,7 +112,7 @@ Partial Public Class J08021F画
             J001102.Text = String.Format("{0:###,###,###,##0}", CDec(J001102.Text))
         End If
         J001202.Text = StrConv(J001202.Text, vbNarrow)
-        If Not IsNumeric(J001202.Text) Then
+        If Not Decimal.TryParse(J001202.Text, Nothing) Then
             J001202.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -122,7 +122,7 @@ Partial Public Class J08021F画
             J001202.Text = String.Format("{0:###,###,###,##0}", CDec(J001202.Text))
         End If
         J001402.Text = StrConv(J001402.Text, vbNarrow)
-        If Not IsNumeric(J001402.Text) Then
+        If Not Decimal.TryParse(J001402.Text, Nothing) Then
             J001402.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -132,7 +132,7 @@ Partial Public Class J08021F画
             J001402.Text = String.Format("{0:###,###,###,##0}", CDec(J001402.Text))
         End If
         J001502.Text = StrConv(J001502.Text, vbNarrow)
-        If Not IsNumeric(J001502.Text) Then
+        If Not Decimal.TryParse(J001502.Text, Nothing) Then
             J001502.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -142,7 +142,7 @@ Partial Public Class J08021F画
             J001502.Text = String.Format("{0:###,###,###,##0}", CDec(J001502.Text))
         End If
         J001602.Text = StrConv(J001602.Text, vbNarrow)
-        If Not IsNumeric(J001602.Text) Then
+        If Not Decimal.TryParse(J001602.Text, Nothing) Then
             J001602.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -152,7 +152,7 @@ Partial Public Class J08021F画
             J001602.Text = String.Format("{0:###,###,###,##0}", CDec(J001602.Text))
         End If
         J001103.Text = StrConv(J001103.Text, vbNarrow)
-        If Not IsNumeric(J001103.Text) Then
+        If Not Decimal.TryParse(J001103.Text, Nothing) Then
             J001103.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -162,7 +162,7 @@ Partial Public Class J08021F画
             J001103.Text = String.Format("{0:###,###,###,##0}", CDec(J001103.Text))
         End If
         J001203.Text = StrConv(J001203.Text, vbNarrow)
-        If Not IsNumeric(J001203.Text) Then
+        If Not Decimal.TryParse(J001203.Text, Nothing) Then
             J001203.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -172,7 +172,7 @@ Partial Public Class J08021F画
             J001203.Text = String.Format("{0:###,###,###,##0}", CDec(J001203.Text))
         End If
         J001403.Text = StrConv(J001403.Text, vbNarrow)
-        If Not IsNumeric(J001403.Text) Then
+        If Not Decimal.TryParse(J001403.Text, Nothing) Then
             J001403.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -182,7 +182,7 @@ Partial Public Class J08021F画
             J001403.Text = String.Format("{0:###,###,###,##0}", CDec(J001403.Text))
         End If
         J001503.Text = StrConv(J001503.Text, vbNarrow)
-        If Not IsNumeric(J001503.Text) Then
+        If Not Decimal.TryParse(J001503.Text, Nothing) Then
             J001503.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -192,7 +192,7 @@ Partial Public Class J08021F画
             J001503.Text = String.Format("{0:###,###,###,##0}", CDec(J001503.Text))
         End If
         J001603.Text = StrConv(J001603.Text, vbNarrow)
-        If Not IsNumeric(J001603.Text) Then
+        If Not Decimal.TryParse(J001603.Text, Nothing) Then
             J001603.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -202,7 +202,7 @@ Partial Public Class J08021F画
             J001603.Text = String.Format("{0:###,###,###,##0}", CDec(J001603.Text))
         End If
         J001104.Text = StrConv(J001104.Text, vbNarrow)
-        If Not IsNumeric(J001104.Text) Then
+        If Not Decimal.TryParse(J001104.Text, Nothing) Then
             J001104.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -212,7 +212,7 @@ Partial Public Class J08021F画
             J001104.Text = String.Format("{0:###,###,###,##0}", CDec(J001104.Text))
         End If
         J001204.Text = StrConv(J001204.Text, vbNarrow)
-        If Not IsNumeric(J001204.Text) Then
+        If Not Decimal.TryParse(J001204.Text, Nothing) Then
             J001204.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -222,7 +222,7 @@ Partial Public Class J08021F画
             J001204.Text = String.Format("{0:###,###,###,##0}", CDec(J001204.Text))
         End If
         J001404.Text = StrConv(J001404.Text, vbNarrow)
-        If Not IsNumeric(J001404.Text) Then
+        If Not Decimal.TryParse(J001404.Text, Nothing) Then
             J001404.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -232,7 +232,7 @@ Partial Public Class J08021F画
             J001404.Text = String.Format("{0:###,###,###,##0}", CDec(J001404.Text))
         End If
         J001504.Text = StrConv(J001504.Text, vbNarrow)
-        If Not IsNumeric(J001504.Text) Then
+        If Not Decimal.TryParse(J001504.Text, Nothing) Then
             J001504.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -242,7 +242,7 @@ Partial Public Class J08021F画
             J001504.Text = String.Format("{0:###,###,###,##0}", CDec(J001504.Text))
         End If
         J001604.Text = StrConv(J001604.Text, vbNarrow)
-        If Not IsNumeric(J001604.Text) Then
+        If Not Decimal.TryParse(J001604.Text, Nothing) Then
             J001604.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -252,7 +252,7 @@ Partial Public Class J08021F画
             J001604.Text = String.Format("{0:###,###,###,##0}", CDec(J001604.Text))
         End If
         J001105.Text = StrConv(J001105.Text, vbNarrow)
-        If Not IsNumeric(J001105.Text) Then
+        If Not Decimal.TryParse(J001105.Text, Nothing) Then
             J001105.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -262,7 +262,7 @@ Partial Public Class J08021F画
             J001105.Text = String.Format("{0:###,###,###,##0}", CDec(J001105.Text))
         End If
         J001205.Text = StrConv(J001205.Text, vbNarrow)
-        If Not IsNumeric(J001205.Text) Then
+        If Not Decimal.TryParse(J001205.Text, Nothing) Then
             J001205.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -272,7 +272,7 @@ Partial Public Class J08021F画
             J001205.Text = String.Format("{0:###,###,###,##0}", CDec(J001205.Text))
         End If
         J001405.Text = StrConv(J001405.Text, vbNarrow)
-        If Not IsNumeric(J001405.Text) Then
+        If Not Decimal.TryParse(J001405.Text, Nothing) Then
             J001405.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -282,7 +282,7 @@ Partial Public Class J08021F画
             J001405.Text = String.Format("{0:###,###,###,##0}", CDec(J001405.Text))
         End If
         J001505.Text = StrConv(J001505.Text, vbNarrow)
-        If Not IsNumeric(J001505.Text) Then
+        If Not Decimal.TryParse(J001505.Text, Nothing) Then
             J001505.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -292,7 +292,7 @@ Partial Public Class J08021F画
             J001505.Text = String.Format("{0:###,###,###,##0}", CDec(J001505.Text))
         End If
         J001605.Text = StrConv(J001605.Text, vbNarrow)
-        If Not IsNumeric(J001605.Text) Then
+        If Not Decimal.TryParse(J001605.Text, Nothing) Then
             J001605.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -302,7 +302,7 @@ Partial Public Class J08021F画
             J001605.Text = String.Format("{0:###,###,###,##0}", CDec(J001605.Text))
         End If
         J001106.Text = StrConv(J001106.Text, vbNarrow)
-        If Not IsNumeric(J001106.Text) Then
+        If Not Decimal.TryParse(J001106.Text, Nothing) Then
             J001106.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -312,7 +312,7 @@ Partial Public Class J08021F画
             J001106.Text = String.Format("{0:###,###,###,##0}", CDec(J001106.Text))
         End If
         J001206.Text = StrConv(J001206.Text, vbNarrow)
-        If Not IsNumeric(J001206.Text) Then
+        If Not Decimal.TryParse(J001206.Text, Nothing) Then
             J001206.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -322,7 +322,7 @@ Partial Public Class J08021F画
             J001206.Text = String.Format("{0:###,###,###,##0}", CDec(J001206.Text))
         End If
         J001406.Text = StrConv(J001406.Text, vbNarrow)
-        If Not IsNumeric(J001406.Text) Then
+        If Not Decimal.TryParse(J001406.Text, Nothing) Then
             J001406.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -332,7 +332,7 @@ Partial Public Class J08021F画
             J001406.Text = String.Format("{0:###,###,###,##0}", CDec(J001406.Text))
         End If
         J001506.Text = StrConv(J001506.Text, vbNarrow)
-        If Not IsNumeric(J001506.Text) Then
+        If Not Decimal.TryParse(J001506.Text, Nothing) Then
             J001506.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -342,7 +342,7 @@ Partial Public Class J08021F画
             J001506.Text = String.Format("{0:###,###,###,##0}", CDec(J001506.Text))
         End If
         J001606.Text = StrConv(J001606.Text, vbNarrow)
-        If Not IsNumeric(J001606.Text) Then
+        If Not Decimal.TryParse(J001606.Text, Nothing) Then
             J001606.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -352,7 +352,7 @@ Partial Public Class J08021F画
             J001606.Text = String.Format("{0:###,###,###,##0}", CDec(J001606.Text))
         End If
         J001107.Text = StrConv(J001107.Text, vbNarrow)
-        If Not IsNumeric(J001107.Text) Then
+        If Not Decimal.TryParse(J001107.Text, Nothing) Then
             J001107.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -362,7 +362,7 @@ Partial Public Class J08021F画
             J001107.Text = String.Format("{0:###,###,###,##0}", CDec(J001107.Text))
         End If
         J001207.Text = StrConv(J001207.Text, vbNarrow)
-        If Not IsNumeric(J001207.Text) Then
+        If Not Decimal.TryParse(J001207.Text, Nothing) Then
             J001207.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -372,7 +372,7 @@ Partial Public Class J08021F画
             J001207.Text = String.Format("{0:###,###,###,##0}", CDec(J001207.Text))
         End If
         J001407.Text = StrConv(J001407.Text, vbNarrow)
-        If Not IsNumeric(J001407.Text) Then
+        If Not Decimal.TryParse(J001407.Text, Nothing) Then
             J001407.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -382,7 +382,7 @@ Partial Public Class J08021F画
             J001407.Text = String.Format("{0:###,###,###,##0}", CDec(J001407.Text))
         End If
         J001507.Text = StrConv(J001507.Text, vbNarrow)
-        If Not IsNumeric(J001507.Text) Then
+        If Not Decimal.TryParse(J001507.Text, Nothing) Then
             J001507.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -392,7 +392,7 @@ Partial Public Class J08021F画
             J001507.Text = String.Format("{0:###,###,###,##0}", CDec(J001507.Text))
         End If
         J001607.Text = StrConv(J001607.Text, vbNarrow)
-        If Not IsNumeric(J001607.Text) Then
+        If Not Decimal.TryParse(J001607.Text, Nothing) Then
             J001607.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -402,7 +402,7 @@ Partial Public Class J08021F画
             J001607.Text = String.Format("{0:###,###,###,##0}", CDec(J001607.Text))
         End If
         J001108.Text = StrConv(J001108.Text, vbNarrow)
-        If Not IsNumeric(J001108.Text) Then
+        If Not Decimal.TryParse(J001108.Text, Nothing) Then
             J001108.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -412,7 +412,7 @@ Partial Public Class J08021F画
             J001108.Text = String.Format("{0:###,###,###,##0}", CDec(J001108.Text))
         End If
         J001208.Text = StrConv(J001208.Text, vbNarrow)
-        If Not IsNumeric(J001208.Text) Then
+        If Not Decimal.TryParse(J001208.Text, Nothing) Then
             J001208.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -422,7 +422,7 @@ Partial Public Class J08021F画
             J001208.Text = String.Format("{0:###,###,###,##0}", CDec(J001208.Text))
         End If
         J001408.Text = StrConv(J001408.Text, vbNarrow)
-        If Not IsNumeric(J001408.Text) Then
+        If Not Decimal.TryParse(J001408.Text, Nothing) Then
             J001408.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -432,7 +432,7 @@ Partial Public Class J08021F画
             J001408.Text = String.Format("{0:###,###,###,##0}", CDec(J001408.Text))
         End If
         J001508.Text = StrConv(J001508.Text, vbNarrow)
-        If Not IsNumeric(J001508.Text) Then
+        If Not Decimal.TryParse(J001508.Text, Nothing) Then
             J001508.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -442,7 +442,7 @@ Partial Public Class J08021F画
             J001508.Text = String.Format("{0:###,###,###,##0}", CDec(J001508.Text))
         End If
         J001608.Text = StrConv(J001608.Text, vbNarrow)
-        If Not IsNumeric(J001608.Text) Then
+        If Not Decimal.TryParse(J001608.Text, Nothing) Then
             J001608.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -452,7 +452,7 @@ Partial Public Class J08021F画
             J001608.Text = String.Format("{0:###,###,###,##0}", CDec(J001608.Text))
         End If
         J001109.Text = StrConv(J001109.Text, vbNarrow)
-        If Not IsNumeric(J001109.Text) Then
+        If Not Decimal.TryParse(J001109.Text, Nothing) Then
             J001109.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -462,7 +462,7 @@ Partial Public Class J08021F画
             J001109.Text = String.Format("{0:###,###,###,##0}", CDec(J001109.Text))
         End If
         J001209.Text = StrConv(J001209.Text, vbNarrow)
-        If Not IsNumeric(J001209.Text) Then
+        If Not Decimal.TryParse(J001209.Text, Nothing) Then
             J001209.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -472,7 +472,7 @@ Partial Public Class J08021F画
             J001209.Text = String.Format("{0:###,###,###,##0}", CDec(J001209.Text))
         End If
         J001409.Text = StrConv(J001409.Text, vbNarrow)
-        If Not IsNumeric(J001409.Text) Then
+        If Not Decimal.TryParse(J001409.Text, Nothing) Then
             J001409.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -482,7 +482,7 @@ Partial Public Class J08021F画
             J001409.Text = String.Format("{0:###,###,###,##0}", CDec(J001409.Text))
         End If
         J001509.Text = StrConv(J001509.Text, vbNarrow)
-        If Not IsNumeric(J001509.Text) Then
+        If Not Decimal.TryParse(J001509.Text, Nothing) Then
             J001509.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -492,7 +492,7 @@ Partial Public Class J08021F画
             J001509.Text = String.Format("{0:###,###,###,##0}", CDec(J001509.Text))
         End If
         J001609.Text = StrConv(J001609.Text, vbNarrow)
-        If Not IsNumeric(J001609.Text) Then
+        If Not Decimal.TryParse(J001609.Text, Nothing) Then
             J001609.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -502,7 +502,7 @@ Partial Public Class J08021F画
             J001609.Text = String.Format("{0:###,###,###,##0}", CDec(J001609.Text))
         End If
         J001110.Text = StrConv(J001110.Text, vbNarrow)
-        If Not IsNumeric(J001110.Text) Then
+        If Not Decimal.TryParse(J001110.Text, Nothing) Then
             J001110.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -512,7 +512,7 @@ Partial Public Class J08021F画
             J001110.Text = String.Format("{0:###,###,###,##0}", CDec(J001110.Text))
         End If
         J001210.Text = StrConv(J001210.Text, vbNarrow)
-        If Not IsNumeric(J001210.Text) Then
+        If Not Decimal.TryParse(J001210.Text, Nothing) Then
             J001210.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -522,7 +522,7 @@ Partial Public Class J08021F画
             J001210.Text = String.Format("{0:###,###,###,##0}", CDec(J001210.Text))
         End If
         J001410.Text = StrConv(J001410.Text, vbNarrow)
-        If Not IsNumeric(J001410.Text) Then
+        If Not Decimal.TryParse(J001410.Text, Nothing) Then
             J001410.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -532,7 +532,7 @@ Partial Public Class J08021F画
             J001410.Text = String.Format("{0:###,###,###,##0}", CDec(J001410.Text))
         End If
         J001510.Text = StrConv(J001510.Text, vbNarrow)
-        If Not IsNumeric(J001510.Text) Then
+        If Not Decimal.TryParse(J001510.Text, Nothing) Then
             J001510.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -542,7 +542,7 @@ Partial Public Class J08021F画
             J001510.Text = String.Format("{0:###,###,###,##0}", CDec(J001510.Text))
         End If
         J001610.Text = StrConv(J001610.Text, vbNarrow)
-        If Not IsNumeric(J001610.Text) Then
+        If Not Decimal.TryParse(J001610.Text, Nothing) Then
             J001610.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -552,7 +552,7 @@ Partial Public Class J08021F画
             J001610.Text = String.Format("{0:###,###,###,##0}", CDec(J001610.Text))
         End If
         J001111.Text = StrConv(J001111.Text, vbNarrow)
-        If Not IsNumeric(J001111.Text) Then
+        If Not Decimal.TryParse(J001111.Text, Nothing) Then
             J001111.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -562,7 +562,7 @@ Partial Public Class J08021F画
             J001111.Text = String.Format("{0:###,###,###,##0}", CDec(J001111.Text))
         End If
         J001211.Text = StrConv(J001211.Text, vbNarrow)
-        If Not IsNumeric(J001211.Text) Then
+        If Not Decimal.TryParse(J001211.Text, Nothing) Then
             J001211.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -572,7 +572,7 @@ Partial Public Class J08021F画
             J001211.Text = String.Format("{0:###,###,###,##0}", CDec(J001211.Text))
         End If
         J001411.Text = StrConv(J001411.Text, vbNarrow)
-        If Not IsNumeric(J001411.Text) Then
+        If Not Decimal.TryParse(J001411.Text, Nothing) Then
             J001411.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -582,7 +582,7 @@ Partial Public Class J08021F画
             J001411.Text = String.Format("{0:###,###,###,##0}", CDec(J001411.Text))
         End If
         J001511.Text = StrConv(J001511.Text, vbNarrow)
-        If Not IsNumeric(J001511.Text) Then
+        If Not Decimal.TryParse(J001511.Text, Nothing) Then
             J001511.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -592,7 +592,7 @@ Partial Public Class J08021F画
             J001511.Text = String.Format("{0:###,###,###,##0}", CDec(J001511.Text))
         End If
         J001611.Text = StrConv(J001611.Text, vbNarrow)
-        If Not IsNumeric(J001611.Text) Then
+        If Not Decimal.TryParse(J001611.Text, Nothing) Then
             J001611.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -602,7 +602,7 @@ Partial Public Class J08021F画
             J001611.Text = String.Format("{0:###,###,###,##0}", CDec(J001611.Text))
         End If
         J001112.Text = StrConv(J001112.Text, vbNarrow)
-        If Not IsNumeric(J001112.Text) Then
+        If Not Decimal.TryParse(J001112.Text, Nothing) Then
             J001112.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -612,7 +612,7 @@ Partial Public Class J08021F画
             J001112.Text = String.Format("{0:###,###,###,##0}", CDec(J001112.Text))
         End If
         J001212.Text = StrConv(J001212.Text, vbNarrow)
-        If Not IsNumeric(J001212.Text) Then
+        If Not Decimal.TryParse(J001212.Text, Nothing) Then
             J001212.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -622,7 +622,7 @@ Partial Public Class J08021F画
             J001212.Text = String.Format("{0:###,###,###,##0}", CDec(J001212.Text))
         End If
         J001412.Text = StrConv(J001412.Text, vbNarrow)
-        If Not IsNumeric(J001412.Text) Then
+        If Not Decimal.TryParse(J001412.Text, Nothing) Then
             J001412.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -632,7 +632,7 @@ Partial Public Class J08021F画
             J001412.Text = String.Format("{0:###,###,###,##0}", CDec(J001412.Text))
         End If
         J001512.Text = StrConv(J001512.Text, vbNarrow)
-        If Not IsNumeric(J001512.Text) Then
+        If Not Decimal.TryParse(J001512.Text, Nothing) Then
             J001512.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -642,7 +642,7 @@ Partial Public Class J08021F画
             J001512.Text = String.Format("{0:###,###,###,##0}", CDec(J001512.Text))
         End If
         J001612.Text = StrConv(J001612.Text, vbNarrow)
-        If Not IsNumeric(J001612.Text) Then
+        If Not Decimal.TryParse(J001612.Text, Nothing) Then
             J001612.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -652,7 +652,7 @@ Partial Public Class J08021F画
             J001612.Text = String.Format("{0:###,###,###,##0}", CDec(J001612.Text))
         End If
         J001113.Text = StrConv(J001113.Text, vbNarrow)
-        If Not IsNumeric(J001113.Text) Then
+        If Not Decimal.TryParse(J001113.Text, Nothing) Then
             J001113.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -662,7 +662,7 @@ Partial Public Class J08021F画
             J001113.Text = String.Format("{0:###,###,###,##0}", CDec(J001113.Text))
         End If
         J001213.Text = StrConv(J001213.Text, vbNarrow)
-        If Not IsNumeric(J001213.Text) Then
+        If Not Decimal.TryParse(J001213.Text, Nothing) Then
             J001213.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -672,7 +672,7 @@ Partial Public Class J08021F画
             J001213.Text = String.Format("{0:###,###,###,##0}", CDec(J001213.Text))
         End If
         J001413.Text = StrConv(J001413.Text, vbNarrow)
-        If Not IsNumeric(J001413.Text) Then
+        If Not Decimal.TryParse(J001413.Text, Nothing) Then
             J001413.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -682,7 +682,7 @@ Partial Public Class J08021F画
             J001413.Text = String.Format("{0:###,###,###,##0}", CDec(J001413.Text))
         End If
         J001513.Text = StrConv(J001513.Text, vbNarrow)
-        If Not IsNumeric(J001513.Text) Then
+        If Not Decimal.TryParse(J001513.Text, Nothing) Then
             J001513.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -692,7 +692,7 @@ Partial Public Class J08021F画
             J001513.Text = String.Format("{0:###,###,###,##0}", CDec(J001513.Text))
         End If
         J001613.Text = StrConv(J001613.Text, vbNarrow)
-        If Not IsNumeric(J001613.Text) Then
+        If Not Decimal.TryParse(J001613.Text, Nothing) Then
             J001613.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -702,7 +702,7 @@ Partial Public Class J08021F画
             J001613.Text = String.Format("{0:###,###,###,##0}", CDec(J001613.Text))
         End If
         J001114.Text = StrConv(J001114.Text, vbNarrow)
-        If Not IsNumeric(J001114.Text) Then
+        If Not Decimal.TryParse(J001114.Text, Nothing) Then
             J001114.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -712,7 +712,7 @@ Partial Public Class J08021F画
             J001114.Text = String.Format("{0:###,###,###,##0}", CDec(J001114.Text))
         End If
         J001214.Text = StrConv(J001214.Text, vbNarrow)
-        If Not IsNumeric(J001214.Text) Then
+        If Not Decimal.TryParse(J001214.Text, Nothing) Then
             J001214.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -722,7 +722,7 @@ Partial Public Class J08021F画
             J001214.Text = String.Format("{0:###,###,###,##0}", CDec(J001214.Text))
         End If
         J001414.Text = StrConv(J001414.Text, vbNarrow)
-        If Not IsNumeric(J001414.Text) Then
+        If Not Decimal.TryParse(J001414.Text, Nothing) Then
             J001414.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -732,7 +732,7 @@ Partial Public Class J08021F画
             J001414.Text = String.Format("{0:###,###,###,##0}", CDec(J001414.Text))
         End If
         J001514.Text = StrConv(J001514.Text, vbNarrow)
-        If Not IsNumeric(J001514.Text) Then
+        If Not Decimal.TryParse(J001514.Text, Nothing) Then
             J001514.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -742,7 +742,7 @@ Partial Public Class J08021F画
             J001514.Text = String.Format("{0:###,###,###,##0}", CDec(J001514.Text))
         End If
         J001614.Text = StrConv(J001614.Text, vbNarrow)
-        If Not IsNumeric(J001614.Text) Then
+        If Not Decimal.TryParse(J001614.Text, Nothing) Then
             J001614.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -752,7 +752,7 @@ Partial Public Class J08021F画
             J001614.Text = String.Format("{0:###,###,###,##0}", CDec(J001614.Text))
         End If
         J001115.Text = StrConv(J001115.Text, vbNarrow)
-        If Not IsNumeric(J001115.Text) Then
+        If Not Decimal.TryParse(J001115.Text, Nothing) Then
             J001115.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -762,7 +762,7 @@ Partial Public Class J08021F画
             J001115.Text = String.Format("{0:###,###,###,##0}", CDec(J001115.Text))
         End If
         J001215.Text = StrConv(J001215.Text, vbNarrow)
-        If Not IsNumeric(J001215.Text) Then
+        If Not Decimal.TryParse(J001215.Text, Nothing) Then
             J001215.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -772,7 +772,7 @@ Partial Public Class J08021F画
             J001215.Text = String.Format("{0:###,###,###,##0}", CDec(J001215.Text))
         End If
         J001415.Text = StrConv(J001415.Text, vbNarrow)
-        If Not IsNumeric(J001415.Text) Then
+        If Not Decimal.TryParse(J001415.Text, Nothing) Then
             J001415.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -782,7 +782,7 @@ Partial Public Class J08021F画
             J001415.Text = String.Format("{0:###,###,###,##0}", CDec(J001415.Text))
         End If
         J001515.Text = StrConv(J001515.Text, vbNarrow)
-        If Not IsNumeric(J001515.Text) Then
+        If Not Decimal.TryParse(J001515.Text, Nothing) Then
             J001515.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -792,7 +792,7 @@ Partial Public Class J08021F画
             J001515.Text = String.Format("{0:###,###,###,##0}", CDec(J001515.Text))
         End If
         J001615.Text = StrConv(J001615.Text, vbNarrow)
-        If Not IsNumeric(J001615.Text) Then
+        If Not Decimal.TryParse(J001615.Text, Nothing) Then
             J001615.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -802,7 +802,7 @@ Partial Public Class J08021F画
             J001615.Text = String.Format("{0:###,###,###,##0}", CDec(J001615.Text))
         End If
         J001116.Text = StrConv(J001116.Text, vbNarrow)
-        If Not IsNumeric(J001116.Text) Then
+        If Not Decimal.TryParse(J001116.Text, Nothing) Then
             J001116.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -812,7 +812,7 @@ Partial Public Class J08021F画
             J001116.Text = String.Format("{0:###,###,###,##0}", CDec(J001116.Text))
         End If
         J001216.Text = StrConv(J001216.Text, vbNarrow)
-        If Not IsNumeric(J001216.Text) Then
+        If Not Decimal.TryParse(J001216.Text, Nothing) Then
             J001216.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -822,7 +822,7 @@ Partial Public Class J08021F画
             J001216.Text = String.Format("{0:###,###,###,##0}", CDec(J001216.Text))
         End If
         J001416.Text = StrConv(J001416.Text, vbNarrow)
-        If Not IsNumeric(J001416.Text) Then
+        If Not Decimal.TryParse(J001416.Text, Nothing) Then
             J001416.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -832,7 +832,7 @@ Partial Public Class J08021F画
             J001416.Text = String.Format("{0:###,###,###,##0}", CDec(J001416.Text))
         End If
         J001516.Text = StrConv(J001516.Text, vbNarrow)
-        If Not IsNumeric(J001516.Text) Then
+        If Not Decimal.TryParse(J001516.Text, Nothing) Then
             J001516.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -842,7 +842,7 @@ Partial Public Class J08021F画
             J001516.Text = String.Format("{0:###,###,###,##0}", CDec(J001516.Text))
         End If
         J001616.Text = StrConv(J001616.Text, vbNarrow)
-        If Not IsNumeric(J001616.Text) Then
+        If Not Decimal.TryParse(J001616.Text, Nothing) Then
             J001616.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -852,7 +852,7 @@ Partial Public Class J08021F画
             J001616.Text = String.Format("{0:###,###,###,##0}", CDec(J001616.Text))
         End If
         J001117.Text = StrConv(J001117.Text, vbNarrow)
-        If Not IsNumeric(J001117.Text) Then
+        If Not Decimal.TryParse(J001117.Text, Nothing) Then
             J001117.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -862,7 +862,7 @@ Partial Public Class J08021F画
             J001117.Text = String.Format("{0:###,###,###,##0}", CDec(J001117.Text))
         End If
         J001217.Text = StrConv(J001217.Text, vbNarrow)
-        If Not IsNumeric(J001217.Text) Then
+        If Not Decimal.TryParse(J001217.Text, Nothing) Then
             J001217.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -872,7 +872,7 @@ Partial Public Class J08021F画
             J001217.Text = String.Format("{0:###,###,###,##0}", CDec(J001217.Text))
         End If
         J001417.Text = StrConv(J001417.Text, vbNarrow)
-        If Not IsNumeric(J001417.Text) Then
+        If Not Decimal.TryParse(J001417.Text, Nothing) Then
             J001417.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -882,7 +882,7 @@ Partial Public Class J08021F画
             J001417.Text = String.Format("{0:###,###,###,##0}", CDec(J001417.Text))
         End If
         J001517.Text = StrConv(J001517.Text, vbNarrow)
-        If Not IsNumeric(J001517.Text) Then
+        If Not Decimal.TryParse(J001517.Text, Nothing) Then
             J001517.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -892,7 +892,7 @@ Partial Public Class J08021F画
             J001517.Text = String.Format("{0:###,###,###,##0}", CDec(J001517.Text))
         End If
         J001617.Text = StrConv(J001617.Text, vbNarrow)
-        If Not IsNumeric(J001617.Text) Then
+        If Not Decimal.TryParse(J001617.Text, Nothing) Then
             J001617.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -902,7 +902,7 @@ Partial Public Class J08021F画
             J001617.Text = String.Format("{0:###,###,###,##0}", CDec(J001617.Text))
         End If
         J001118.Text = StrConv(J001118.Text, vbNarrow)
-        If Not IsNumeric(J001118.Text) Then
+        If Not Decimal.TryParse(J001118.Text, Nothing) Then
             J001118.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -912,7 +912,7 @@ Partial Public Class J08021F画
             J001118.Text = String.Format("{0:###,###,###,##0}", CDec(J001118.Text))
         End If
         J001218.Text = StrConv(J001218.Text, vbNarrow)
-        If Not IsNumeric(J001218.Text) Then
+        If Not Decimal.TryParse(J001218.Text, Nothing) Then
             J001218.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -922,7 +922,7 @@ Partial Public Class J08021F画
             J001218.Text = String.Format("{0:###,###,###,##0}", CDec(J001218.Text))
         End If
         J001418.Text = StrConv(J001418.Text, vbNarrow)
-        If Not IsNumeric(J001418.Text) Then
+        If Not Decimal.TryParse(J001418.Text, Nothing) Then
             J001418.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -932,7 +932,7 @@ Partial Public Class J08021F画
             J001418.Text = String.Format("{0:###,###,###,##0}", CDec(J001418.Text))
         End If
         J001518.Text = StrConv(J001518.Text, vbNarrow)
-        If Not IsNumeric(J001518.Text) Then
+        If Not Decimal.TryParse(J001518.Text, Nothing) Then
             J001518.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -942,7 +942,7 @@ Partial Public Class J08021F画
             J001518.Text = String.Format("{0:###,###,###,##0}", CDec(J001518.Text))
         End If
         J001618.Text = StrConv(J001618.Text, vbNarrow)
-        If Not IsNumeric(J001618.Text) Then
+        If Not Decimal.TryParse(J001618.Text, Nothing) Then
             J001618.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -952,7 +952,7 @@ Partial Public Class J08021F画
             J001618.Text = String.Format("{0:###,###,###,##0}", CDec(J001618.Text))
         End If
         J001119.Text = StrConv(J001119.Text, vbNarrow)
-        If Not IsNumeric(J001119.Text) Then
+        If Not Decimal.TryParse(J001119.Text, Nothing) Then
             J001119.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -962,7 +962,7 @@ Partial Public Class J08021F画
             J001119.Text = String.Format("{0:###,###,###,##0}", CDec(J001119.Text))
         End If
         J001219.Text = StrConv(J001219.Text, vbNarrow)
-        If Not IsNumeric(J001219.Text) Then
+        If Not Decimal.TryParse(J001219.Text, Nothing) Then
             J001219.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -972,7 +972,7 @@ Partial Public Class J08021F画
             J001219.Text = String.Format("{0:###,###,###,##0}", CDec(J001219.Text))
         End If
         J001419.Text = StrConv(J001419.Text, vbNarrow)
-        If Not IsNumeric(J001419.Text) Then
+        If Not Decimal.TryParse(J001419.Text, Nothing) Then
             J001419.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -982,7 +982,7 @@ Partial Public Class J08021F画
             J001419.Text = String.Format("{0:###,###,###,##0}", CDec(J001419.Text))
         End If
         J001519.Text = StrConv(J001519.Text, vbNarrow)
-        If Not IsNumeric(J001519.Text) Then
+        If Not Decimal.TryParse(J001519.Text, Nothing) Then
             J001519.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -994,7 +994,7 @@ Partial Public Class J08021F画
         ' From suffix 20 onward no J0016 box is checked, so each group from here on has four
         ' blocks instead of five.
         J001120.Text = StrConv(J001120.Text, vbNarrow)
-        If Not IsNumeric(J001120.Text) Then
+        If Not Decimal.TryParse(J001120.Text, Nothing) Then
             J001120.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1004,7 +1004,7 @@ Partial Public Class J08021F画
             J001120.Text = String.Format("{0:###,###,###,##0}", CDec(J001120.Text))
         End If
         J001220.Text = StrConv(J001220.Text, vbNarrow)
-        If Not IsNumeric(J001220.Text) Then
+        If Not Decimal.TryParse(J001220.Text, Nothing) Then
             J001220.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1014,7 +1014,7 @@ Partial Public Class J08021F画
             J001220.Text = String.Format("{0:###,###,###,##0}", CDec(J001220.Text))
         End If
         J001420.Text = StrConv(J001420.Text, vbNarrow)
-        If Not IsNumeric(J001420.Text) Then
+        If Not Decimal.TryParse(J001420.Text, Nothing) Then
             J001420.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1024,7 +1024,7 @@ Partial Public Class J08021F画
             J001420.Text = String.Format("{0:###,###,###,##0}", CDec(J001420.Text))
         End If
         J001520.Text = StrConv(J001520.Text, vbNarrow)
-        If Not IsNumeric(J001520.Text) Then
+        If Not Decimal.TryParse(J001520.Text, Nothing) Then
             J001520.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1034,7 +1034,7 @@ Partial Public Class J08021F画
             J001520.Text = String.Format("{0:###,###,###,##0}", CDec(J001520.Text))
         End If
         J001121.Text = StrConv(J001121.Text, vbNarrow)
-        If Not IsNumeric(J001121.Text) Then
+        If Not Decimal.TryParse(J001121.Text, Nothing) Then
             J001121.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1044,7 +1044,7 @@ Partial Public Class J08021F画
             J001121.Text = String.Format("{0:###,###,###,##0}", CDec(J001121.Text))
         End If
         J001221.Text = StrConv(J001221.Text, vbNarrow)
-        If Not IsNumeric(J001221.Text) Then
+        If Not Decimal.TryParse(J001221.Text, Nothing) Then
             J001221.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1054,7 +1054,7 @@ Partial Public Class J08021F画
             J001221.Text = String.Format("{0:###,###,###,##0}", CDec(J001221.Text))
         End If
         J001421.Text = StrConv(J001421.Text, vbNarrow)
-        If Not IsNumeric(J001421.Text) Then
+        If Not Decimal.TryParse(J001421.Text, Nothing) Then
             J001421.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1064,7 +1064,7 @@ Partial Public Class J08021F画
             J001421.Text = String.Format("{0:###,###,###,##0}", CDec(J001421.Text))
         End If
         J001521.Text = StrConv(J001521.Text, vbNarrow)
-        If Not IsNumeric(J001521.Text) Then
+        If Not Decimal.TryParse(J001521.Text, Nothing) Then
             J001521.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1074,7 +1074,7 @@ Partial Public Class J08021F画
             J001521.Text = String.Format("{0:###,###,###,##0}", CDec(J001521.Text))
         End If
         J001122.Text = StrConv(J001122.Text, vbNarrow)
-        If Not IsNumeric(J001122.Text) Then
+        If Not Decimal.TryParse(J001122.Text, Nothing) Then
             J001122.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1084,7 +1084,7 @@ Partial Public Class J08021F画
             J001122.Text = String.Format("{0:###,###,###,##0}", CDec(J001122.Text))
         End If
         J001222.Text = StrConv(J001222.Text, vbNarrow)
-        If Not IsNumeric(J001222.Text) Then
+        If Not Decimal.TryParse(J001222.Text, Nothing) Then
             J001222.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1094,7 +1094,7 @@ Partial Public Class J08021F画
             J001222.Text = String.Format("{0:###,###,###,##0}", CDec(J001222.Text))
         End If
         J001422.Text = StrConv(J001422.Text, vbNarrow)
-        If Not IsNumeric(J001422.Text) Then
+        If Not Decimal.TryParse(J001422.Text, Nothing) Then
             J001422.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1104,7 +1104,7 @@ Partial Public Class J08021F画
             J001422.Text = String.Format("{0:###,###,###,##0}", CDec(J001422.Text))
         End If
         J001522.Text = StrConv(J001522.Text, vbNarrow)
-        If Not IsNumeric(J001522.Text) Then
+        If Not Decimal.TryParse(J001522.Text, Nothing) Then
             J001522.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1114,7 +1114,7 @@ Partial Public Class J08021F画
             J001522.Text = String.Format("{0:###,###,###,##0}", CDec(J001522.Text))
         End If
         J001123.Text = StrConv(J001123.Text, vbNarrow)
-        If Not IsNumeric(J001123.Text) Then
+        If Not Decimal.TryParse(J001123.Text, Nothing) Then
             J001123.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1124,7 +1124,7 @@ Partial Public Class J08021F画
             J001123.Text = String.Format("{0:###,###,###,##0}", CDec(J001123.Text))
         End If
         J001223.Text = StrConv(J001223.Text, vbNarrow)
-        If Not IsNumeric(J001223.Text) Then
+        If Not Decimal.TryParse(J001223.Text, Nothing) Then
             J001223.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1134,7 +1134,7 @@ Partial Public Class J08021F画
             J001223.Text = String.Format("{0:###,###,###,##0}", CDec(J001223.Text))
         End If
         J001423.Text = StrConv(J001423.Text, vbNarrow)
-        If Not IsNumeric(J001423.Text) Then
+        If Not Decimal.TryParse(J001423.Text, Nothing) Then
             J001423.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1144,7 +1144,7 @@ Partial Public Class J08021F画
             J001423.Text = String.Format("{0:###,###,###,##0}", CDec(J001423.Text))
         End If
         J001523.Text = StrConv(J001523.Text, vbNarrow)
-        If Not IsNumeric(J001523.Text) Then
+        If Not Decimal.TryParse(J001523.Text, Nothing) Then
             J001523.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1154,7 +1154,7 @@ Partial Public Class J08021F画
             J001523.Text = String.Format("{0:###,###,###,##0}", CDec(J001523.Text))
         End If
         J001124.Text = StrConv(J001124.Text, vbNarrow)
-        If Not IsNumeric(J001124.Text) Then
+        If Not Decimal.TryParse(J001124.Text, Nothing) Then
             J001124.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1164,7 +1164,7 @@ Partial Public Class J08021F画
             J001124.Text = String.Format("{0:###,###,###,##0}", CDec(J001124.Text))
         End If
         J001224.Text = StrConv(J001224.Text, vbNarrow)
-        If Not IsNumeric(J001224.Text) Then
+        If Not Decimal.TryParse(J001224.Text, Nothing) Then
             J001224.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1174,7 +1174,7 @@ Partial Public Class J08021F画
             J001224.Text = String.Format("{0:###,###,###,##0}", CDec(J001224.Text))
         End If
         J001424.Text = StrConv(J001424.Text, vbNarrow)
-        If Not IsNumeric(J001424.Text) Then
+        If Not Decimal.TryParse(J001424.Text, Nothing) Then
             J001424.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1184,7 +1184,7 @@ Partial Public Class J08021F画
             J001424.Text = String.Format("{0:###,###,###,##0}", CDec(J001424.Text))
         End If
         J001524.Text = StrConv(J001524.Text, vbNarrow)
-        If Not IsNumeric(J001524.Text) Then
+        If Not Decimal.TryParse(J001524.Text, Nothing) Then
             J001524.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1194,7 +1194,7 @@ Partial Public Class J08021F画
             J001524.Text = String.Format("{0:###,###,###,##0}", CDec(J001524.Text))
         End If
         J001125.Text = StrConv(J001125.Text, vbNarrow)
-        If Not IsNumeric(J001125.Text) Then
+        If Not Decimal.TryParse(J001125.Text, Nothing) Then
             J001125.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1204,7 +1204,7 @@ Partial Public Class J08021F画
             J001125.Text = String.Format("{0:###,###,###,##0}", CDec(J001125.Text))
         End If
         J001225.Text = StrConv(J001225.Text, vbNarrow)
-        If Not IsNumeric(J001225.Text) Then
+        If Not Decimal.TryParse(J001225.Text, Nothing) Then
             J001225.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1214,7 +1214,7 @@ Partial Public Class J08021F画
             J001225.Text = String.Format("{0:###,###,###,##0}", CDec(J001225.Text))
         End If
         J001425.Text = StrConv(J001425.Text, vbNarrow)
-        If Not IsNumeric(J001425.Text) Then
+        If Not Decimal.TryParse(J001425.Text, Nothing) Then
             J001425.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1224,7 +1224,7 @@ Partial Public Class J08021F画
             J001425.Text = String.Format("{0:###,###,###,##0}", CDec(J001425.Text))
         End If
         J001525.Text = StrConv(J001525.Text, vbNarrow)
-        If Not IsNumeric(J001525.Text) Then
+        If Not Decimal.TryParse(J001525.Text, Nothing) Then
             J001525.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1234,7 +1234,7 @@ Partial Public Class J08021F画
             J001525.Text = String.Format("{0:###,###,###,##0}", CDec(J001525.Text))
         End If
         J001126.Text = StrConv(J001126.Text, vbNarrow)
-        If Not IsNumeric(J001126.Text) Then
+        If Not Decimal.TryParse(J001126.Text, Nothing) Then
             J001126.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1244,7 +1244,7 @@ Partial Public Class J08021F画
             J001126.Text = String.Format("{0:###,###,###,##0}", CDec(J001126.Text))
         End If
         J001226.Text = StrConv(J001226.Text, vbNarrow)
-        If Not IsNumeric(J001226.Text) Then
+        If Not Decimal.TryParse(J001226.Text, Nothing) Then
             J001226.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1254,7 +1254,7 @@ Partial Public Class J08021F画
             J001226.Text = String.Format("{0:###,###,###,##0}", CDec(J001226.Text))
         End If
         J001426.Text = StrConv(J001426.Text, vbNarrow)
-        If Not IsNumeric(J001426.Text) Then
+        If Not Decimal.TryParse(J001426.Text, Nothing) Then
             J001426.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1264,7 +1264,7 @@ Partial Public Class J08021F画
             J001426.Text = String.Format("{0:###,###,###,##0}", CDec(J001426.Text))
         End If
         J001526.Text = StrConv(J001526.Text, vbNarrow)
-        If Not IsNumeric(J001526.Text) Then
+        If Not Decimal.TryParse(J001526.Text, Nothing) Then
             J001526.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1274,7 +1274,7 @@ Partial Public Class J08021F画
             J001526.Text = String.Format("{0:###,###,###,##0}", CDec(J001526.Text))
         End If
         J001127.Text = StrConv(J001127.Text, vbNarrow)
-        If Not IsNumeric(J001127.Text) Then
+        If Not Decimal.TryParse(J001127.Text, Nothing) Then
             J001127.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1284,7 +1284,7 @@ Partial Public Class J08021F画
             J001127.Text = String.Format("{0:###,###,###,##0}", CDec(J001127.Text))
         End If
         J001227.Text = StrConv(J001227.Text, vbNarrow)
-        If Not IsNumeric(J001227.Text) Then
+        If Not Decimal.TryParse(J001227.Text, Nothing) Then
             J001227.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1294,7 +1294,7 @@ Partial Public Class J08021F画
             J001227.Text = String.Format("{0:###,###,###,##0}", CDec(J001227.Text))
         End If
         J001427.Text = StrConv(J001427.Text, vbNarrow)
-        If Not IsNumeric(J001427.Text) Then
+        If Not Decimal.TryParse(J001427.Text, Nothing) Then
             J001427.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1304,7 +1304,7 @@ Partial Public Class J08021F画
             J001427.Text = String.Format("{0:###,###,###,##0}", CDec(J001427.Text))
         End If
         J001527.Text = StrConv(J001527.Text, vbNarrow)
-        If Not IsNumeric(J001527.Text) Then
+        If Not Decimal.TryParse(J001527.Text, Nothing) Then
             J001527.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1314,7 +1314,7 @@ Partial Public Class J08021F画
             J001527.Text = String.Format("{0:###,###,###,##0}", CDec(J001527.Text))
         End If
         J001128.Text = StrConv(J001128.Text, vbNarrow)
-        If Not IsNumeric(J001128.Text) Then
+        If Not Decimal.TryParse(J001128.Text, Nothing) Then
             J001128.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1324,7 +1324,7 @@ Partial Public Class J08021F画
             J001128.Text = String.Format("{0:###,###,###,##0}", CDec(J001128.Text))
         End If
         J001228.Text = StrConv(J001228.Text, vbNarrow)
-        If Not IsNumeric(J001228.Text) Then
+        If Not Decimal.TryParse(J001228.Text, Nothing) Then
             J001228.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1334,7 +1334,7 @@ Partial Public Class J08021F画
             J001228.Text = String.Format("{0:###,###,###,##0}", CDec(J001228.Text))
         End If
         J001428.Text = StrConv(J001428.Text, vbNarrow)
-        If Not IsNumeric(J001428.Text) Then
+        If Not Decimal.TryParse(J001428.Text, Nothing) Then
             J001428.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1344,7 +1344,7 @@ Partial Public Class J08021F画
             J001428.Text = String.Format("{0:###,###,###,##0}", CDec(J001428.Text))
         End If
         J001528.Text = StrConv(J001528.Text, vbNarrow)
-        If Not IsNumeric(J001528.Text) Then
+        If Not Decimal.TryParse(J001528.Text, Nothing) Then
             J001528.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1354,7 +1354,7 @@ Partial Public Class J08021F画
             J001528.Text = String.Format("{0:###,###,###,##0}", CDec(J001528.Text))
         End If
         J001129.Text = StrConv(J001129.Text, vbNarrow)
-        If Not IsNumeric(J001129.Text) Then
+        If Not Decimal.TryParse(J001129.Text, Nothing) Then
             J001129.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1364,7 +1364,7 @@ Partial Public Class J08021F画
             J001129.Text = String.Format("{0:###,###,###,##0}", CDec(J001129.Text))
         End If
         J001229.Text = StrConv(J001229.Text, vbNarrow)
-        If Not IsNumeric(J001229.Text) Then
+        If Not Decimal.TryParse(J001229.Text, Nothing) Then
             J001229.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1374,7 +1374,7 @@ Partial Public Class J08021F画
             J001229.Text = String.Format("{0:###,###,###,##0}", CDec(J001229.Text))
         End If
         J001429.Text = StrConv(J001429.Text, vbNarrow)
-        If Not IsNumeric(J001429.Text) Then
+        If Not Decimal.TryParse(J001429.Text, Nothing) Then
             J001429.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1384,7 +1384,7 @@ Partial Public Class J08021F画
             J001429.Text = String.Format("{0:###,###,###,##0}", CDec(J001429.Text))
         End If
         J001529.Text = StrConv(J001529.Text, vbNarrow)
-        If Not IsNumeric(J001529.Text) Then
+        If Not Decimal.TryParse(J001529.Text, Nothing) Then
             J001529.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1394,7 +1394,7 @@ Partial Public Class J08021F画
             J001529.Text = String.Format("{0:###,###,###,##0}", CDec(J001529.Text))
         End If
         J001130.Text = StrConv(J001130.Text, vbNarrow)
-        If Not IsNumeric(J001130.Text) Then
+        If Not Decimal.TryParse(J001130.Text, Nothing) Then
             J001130.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1404,7 +1404,7 @@ Partial Public Class J08021F画
             J001130.Text = String.Format("{0:###,###,###,##0}", CDec(J001130.Text))
         End If
         J001230.Text = StrConv(J001230.Text, vbNarrow)
-        If Not IsNumeric(J001230.Text) Then
+        If Not Decimal.TryParse(J001230.Text, Nothing) Then
             J001230.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1414,7 +1414,7 @@ Partial Public Class J08021F画
             J001230.Text = String.Format("{0:###,###,###,##0}", CDec(J001230.Text))
         End If
         J001430.Text = StrConv(J001430.Text, vbNarrow)
-        If Not IsNumeric(J001430.Text) Then
+        If Not Decimal.TryParse(J001430.Text, Nothing) Then
             J001430.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1424,7 +1424,7 @@ Partial Public Class J08021F画
             J001430.Text = String.Format("{0:###,###,###,##0}", CDec(J001430.Text))
         End If
         J001530.Text = StrConv(J001530.Text, vbNarrow)
-        If Not IsNumeric(J001530.Text) Then
+        If Not Decimal.TryParse(J001530.Text, Nothing) Then
             J001530.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1434,7 +1434,7 @@ Partial Public Class J08021F画
             J001530.Text = String.Format("{0:###,###,###,##0}", CDec(J001530.Text))
         End If
         J001131.Text = StrConv(J001131.Text, vbNarrow)
-        If Not IsNumeric(J001131.Text) Then
+        If Not Decimal.TryParse(J001131.Text, Nothing) Then
             J001131.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1444,7 +1444,7 @@ Partial Public Class J08021F画
             J001131.Text = String.Format("{0:###,###,###,##0}", CDec(J001131.Text))
         End If
         J001231.Text = StrConv(J001231.Text, vbNarrow)
-        If Not IsNumeric(J001231.Text) Then
+        If Not Decimal.TryParse(J001231.Text, Nothing) Then
             J001231.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1454,7 +1454,7 @@ Partial Public Class J08021F画
             J001231.Text = String.Format("{0:###,###,###,##0}", CDec(J001231.Text))
         End If
         J001431.Text = StrConv(J001431.Text, vbNarrow)
-        If Not IsNumeric(J001431.Text) Then
+        If Not Decimal.TryParse(J001431.Text, Nothing) Then
             J001431.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1464,7 +1464,7 @@ Partial Public Class J08021F画
             J001431.Text = String.Format("{0:###,###,###,##0}", CDec(J001431.Text))
         End If
         J001531.Text = StrConv(J001531.Text, vbNarrow)
-        If Not IsNumeric(J001531.Text) Then
+        If Not Decimal.TryParse(J001531.Text, Nothing) Then
             J001531.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1474,7 +1474,7 @@ Partial Public Class J08021F画
             J001531.Text = String.Format("{0:###,###,###,##0}", CDec(J001531.Text))
         End If
         J001132.Text = StrConv(J001132.Text, vbNarrow)
-        If Not IsNumeric(J001132.Text) Then
+        If Not Decimal.TryParse(J001132.Text, Nothing) Then
             J001132.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1484,7 +1484,7 @@ Partial Public Class J08021F画
             J001132.Text = String.Format("{0:###,###,###,##0}", CDec(J001132.Text))
         End If
         J001232.Text = StrConv(J001232.Text, vbNarrow)
-        If Not IsNumeric(J001232.Text) Then
+        If Not Decimal.TryParse(J001232.Text, Nothing) Then
             J001232.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1494,7 +1494,7 @@ Partial Public Class J08021F画
             J001232.Text = String.Format("{0:###,###,###,##0}", CDec(J001232.Text))
         End If
         J001432.Text = StrConv(J001432.Text, vbNarrow)
-        If Not IsNumeric(J001432.Text) Then
+        If Not Decimal.TryParse(J001432.Text, Nothing) Then
             J001432.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1504,7 +1504,7 @@ Partial Public Class J08021F画
             J001432.Text = String.Format("{0:###,###,###,##0}", CDec(J001432.Text))
         End If
         J001532.Text = StrConv(J001532.Text, vbNarrow)
-        If Not IsNumeric(J001532.Text) Then
+        If Not Decimal.TryParse(J001532.Text, Nothing) Then
             J001532.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1514,7 +1514,7 @@ Partial Public Class J08021F画
             J001532.Text = String.Format("{0:###,###,###,##0}", CDec(J001532.Text))
         End If
         J001133.Text = StrConv(J001133.Text, vbNarrow)
-        If Not IsNumeric(J001133.Text) Then
+        If Not Decimal.TryParse(J001133.Text, Nothing) Then
             J001133.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1524,7 +1524,7 @@ Partial Public Class J08021F画
             J001133.Text = String.Format("{0:###,###,###,##0}", CDec(J001133.Text))
         End If
         J001233.Text = StrConv(J001233.Text, vbNarrow)
-        If Not IsNumeric(J001233.Text) Then
+        If Not Decimal.TryParse(J001233.Text, Nothing) Then
             J001233.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1534,7 +1534,7 @@ Partial Public Class J08021F画
             J001233.Text = String.Format("{0:###,###,###,##0}", CDec(J001233.Text))
         End If
         J001433.Text = StrConv(J001433.Text, vbNarrow)
-        If Not IsNumeric(J001433.Text) Then
+        If Not Decimal.TryParse(J001433.Text, Nothing) Then
             J001433.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1544,7 +1544,7 @@ Partial Public Class J08021F画
             J001433.Text = String.Format("{0:###,###,###,##0}", CDec(J001433.Text))
         End If
         J001533.Text = StrConv(J001533.Text, vbNarrow)
-        If Not IsNumeric(J001533.Text) Then
+        If Not Decimal.TryParse(J001533.Text, Nothing) Then
             J001533.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1554,7 +1554,7 @@ Partial Public Class J08021F画
             J001533.Text = String.Format("{0:###,###,###,##0}", CDec(J001533.Text))
         End If
         J001134.Text = StrConv(J001134.Text, vbNarrow)
-        If Not IsNumeric(J001134.Text) Then
+        If Not Decimal.TryParse(J001134.Text, Nothing) Then
             J001134.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1564,7 +1564,7 @@ Partial Public Class J08021F画
             J001134.Text = String.Format("{0:###,###,###,##0}", CDec(J001134.Text))
         End If
         J001234.Text = StrConv(J001234.Text, vbNarrow)
-        If Not IsNumeric(J001234.Text) Then
+        If Not Decimal.TryParse(J001234.Text, Nothing) Then
             J001234.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1574,7 +1574,7 @@ Partial Public Class J08021F画
             J001234.Text = String.Format("{0:###,###,###,##0}", CDec(J001234.Text))
         End If
         J001434.Text = StrConv(J001434.Text, vbNarrow)
-        If Not IsNumeric(J001434.Text) Then
+        If Not Decimal.TryParse(J001434.Text, Nothing) Then
             J001434.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1584,7 +1584,7 @@ Partial Public Class J08021F画
             J001434.Text = String.Format("{0:###,###,###,##0}", CDec(J001434.Text))
         End If
         J001534.Text = StrConv(J001534.Text, vbNarrow)
-        If Not IsNumeric(J001534.Text) Then
+        If Not Decimal.TryParse(J001534.Text, Nothing) Then
             J001534.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1594,7 +1594,7 @@ Partial Public Class J08021F画
             J001534.Text = String.Format("{0:###,###,###,##0}", CDec(J001534.Text))
         End If
         J001135.Text = StrConv(J001135.Text, vbNarrow)
-        If Not IsNumeric(J001135.Text) Then
+        If Not Decimal.TryParse(J001135.Text, Nothing) Then
             J001135.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1604,7 +1604,7 @@ Partial Public Class J08021F画
             J001135.Text = String.Format("{0:###,###,###,##0}", CDec(J001135.Text))
         End If
         J001235.Text = StrConv(J001235.Text, vbNarrow)
-        If Not IsNumeric(J001235.Text) Then
+        If Not Decimal.TryParse(J001235.Text, Nothing) Then
             J001235.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1614,7 +1614,7 @@ Partial Public Class J08021F画
             J001235.Text = String.Format("{0:###,###,###,##0}", CDec(J001235.Text))
         End If
         J001435.Text = StrConv(J001435.Text, vbNarrow)
-        If Not IsNumeric(J001435.Text) Then
+        If Not Decimal.TryParse(J001435.Text, Nothing) Then
             J001435.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1624,7 +1624,7 @@ Partial Public Class J08021F画
             J001435.Text = String.Format("{0:###,###,###,##0}", CDec(J001435.Text))
         End If
         J001535.Text = StrConv(J001535.Text, vbNarrow)
-        If Not IsNumeric(J001535.Text) Then
+        If Not Decimal.TryParse(J001535.Text, Nothing) Then
             J001535.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1634,7 +1634,7 @@ Partial Public Class J08021F画
             J001535.Text = String.Format("{0:###,###,###,##0}", CDec(J001535.Text))
         End If
         J001136.Text = StrConv(J001136.Text, vbNarrow)
-        If Not IsNumeric(J001136.Text) Then
+        If Not Decimal.TryParse(J001136.Text, Nothing) Then
             J001136.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1644,7 +1644,7 @@ Partial Public Class J08021F画
             J001136.Text = String.Format("{0:###,###,###,##0}", CDec(J001136.Text))
         End If
         J001236.Text = StrConv(J001236.Text, vbNarrow)
-        If Not IsNumeric(J001236.Text) Then
+        If Not Decimal.TryParse(J001236.Text, Nothing) Then
             J001236.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1654,7 +1654,7 @@ Partial Public Class J08021F画
             J001236.Text = String.Format("{0:###,###,###,##0}", CDec(J001236.Text))
         End If
         J001436.Text = StrConv(J001436.Text, vbNarrow)
-        If Not IsNumeric(J001436.Text) Then
+        If Not Decimal.TryParse(J001436.Text, Nothing) Then
             J001436.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True
@@ -1664,7 +1664,7 @@ Partial Public Class J08021F画
             J001436.Text = String.Format("{0:###,###,###,##0}", CDec(J001436.Text))
         End If
         J001536.Text = StrConv(J001536.Text, vbNarrow)
-        If Not IsNumeric(J001536.Text) Then
+        If Not Decimal.TryParse(J001536.Text, Nothing) Then
             J001536.Text = 0
             If mErrFlg = False Then
                 mErrFlg = True

@@ -26,10 +26,10 @@ Partial Public Class J08021画
         'J0011
         J0011.Text = StrConv(J0011.Text, VbStrConv.Narrow) '半角変換
         ' The narrowing above has to come before this test, so that full-width digits and signs
-        ' are judged as half-width text. IsNumeric returns False for an empty string. A blank
+        ' are judged as half-width text. Decimal.TryParse returns False for an empty string. A blank
         ' field therefore counts as an error and is set to 0, the same as any other non-numeric
         ' entry.
-        If Not IsNumeric(J0011.Text) Then
+        If Not Decimal.TryParse(J0011.Text, Nothing) Then
             ' What the user typed is replaced, not kept. The Integer 0 is written to the box as
             ' the text "0". Every failing field is reset this way, not only the one that later
             ' gets the focus.
@@ -56,7 +56,7 @@ Partial Public Class J08021画
         ' This block and every one after it repeat the J0011 steps for one more field. Moving a
         ' block changes which failing field gets the focus. Leaving a field out means it is
         ' neither narrowed, checked nor formatted.
-        If Not IsNumeric(J0012.Text) Then
+        If Not Decimal.TryParse(J0012.Text, Nothing) Then
             J0012.Text = 0
             If errflg = False Then
                 errflg = True
@@ -68,7 +68,7 @@ Partial Public Class J08021画
 
         'J0015
         J0015.Text = StrConv(J0015.Text, VbStrConv.Narrow) '半角変換
-        If Not IsNumeric(J0015.Text) Then
+        If Not Decimal.TryParse(J0015.Text, Nothing) Then
             J0015.Text = 0
             If errflg = False Then
                 errflg = True
@@ -80,7 +80,7 @@ Partial Public Class J08021画
 
         'J0016
         J0016.Text = StrConv(J0016.Text, VbStrConv.Narrow) '半角変換
-        If Not IsNumeric(J0016.Text) Then
+        If Not Decimal.TryParse(J0016.Text, Nothing) Then
             J0016.Text = 0
             If errflg = False Then
                 errflg = True
@@ -92,7 +92,7 @@ Partial Public Class J08021画
 
         'J0017
         J0017.Text = StrConv(J0017.Text, VbStrConv.Narrow) '半角変換
-        If Not IsNumeric(J0017.Text) Then
+        If Not Decimal.TryParse(J0017.Text, Nothing) Then
             J0017.Text = 0
             If errflg = False Then
                 errflg = True
@@ -104,7 +104,7 @@ Partial Public Class J08021画
 
         'J0031
         J0031.Text = StrConv(J0031.Text, VbStrConv.Narrow) '半角変換
-        If Not IsNumeric(J0031.Text) Then
+        If Not Decimal.TryParse(J0031.Text, Nothing) Then
             J0031.Text = 0
             If errflg = False Then
                 errflg = True
@@ -116,7 +116,7 @@ Partial Public Class J08021画
 
         'J0032
         J0032.Text = StrConv(J0032.Text, VbStrConv.Narrow) '半角変換
-        If Not IsNumeric(J0032.Text) Then
+        If Not Decimal.TryParse(J0032.Text, Nothing) Then
             J0032.Text = 0
             If errflg = False Then
                 errflg = True
@@ -128,7 +128,7 @@ Partial Public Class J08021画
 
         'J0035
         J0035.Text = StrConv(J0035.Text, VbStrConv.Narrow) '半角変換
-        If Not IsNumeric(J0035.Text) Then
+        If Not Decimal.TryParse(J0035.Text, Nothing) Then
             J0035.Text = 0
             If errflg = False Then
                 errflg = True
@@ -140,7 +140,7 @@ Partial Public Class J08021画
 
         'J0036
         J0036.Text = StrConv(J0036.Text, VbStrConv.Narrow) '半角変換
-        If Not IsNumeric(J0036.Text) Then
+        If Not Decimal.TryParse(J0036.Text, Nothing) Then
             J0036.Text = 0
             If errflg = False Then
                 errflg = True
@@ -152,7 +152,7 @@ Partial Public Class J08021画
 
         'J0037
         J0037.Text = StrConv(J0037.Text, VbStrConv.Narrow) '半角変換
-        If Not IsNumeric(J0037.Text) Then
+        If Not Decimal.TryParse(J0037.Text, Nothing) Then
             J0037.Text = 0
             If errflg = False Then
                 errflg = True
@@ -164,7 +164,7 @@ Partial Public Class J08021画
 
         'J0051
         J0051.Text = StrConv(J0051.Text, VbStrConv.Narrow) '半角変換
-        If Not IsNumeric(J0051.Text) Then
+        If Not Decimal.TryParse(J0051.Text, Nothing) Then
             J0051.Text = 0
             If errflg = False Then
                 errflg = True
@@ -176,7 +176,7 @@ Partial Public Class J08021画
 
         'J0052
         J0052.Text = StrConv(J0052.Text, VbStrConv.Narrow) '半角変換
-        If Not IsNumeric(J0052.Text) Then
+        If Not Decimal.TryParse(J0052.Text, Nothing) Then
             J0052.Text = 0
             If errflg = False Then
                 errflg = True
@@ -188,7 +188,7 @@ Partial Public Class J08021画
 
         'J0055
         J0055.Text = StrConv(J0055.Text, VbStrConv.Narrow) '半角変換
-        If Not IsNumeric(J0055.Text) Then
+        If Not Decimal.TryParse(J0055.Text, Nothing) Then
             J0055.Text = 0
             If errflg = False Then
                 errflg = True
@@ -200,7 +200,7 @@ Partial Public Class J08021画
 
         'J0056
         J0056.Text = StrConv(J0056.Text, VbStrConv.Narrow) '半角変換
-        If Not IsNumeric(J0056.Text) Then
+        If Not Decimal.TryParse(J0056.Text, Nothing) Then
             J0056.Text = 0
             If errflg = False Then
                 errflg = True
@@ -212,7 +212,7 @@ Partial Public Class J08021画
 
         'J0057
         J0057.Text = StrConv(J0057.Text, VbStrConv.Narrow) '半角変換
-        If Not IsNumeric(J0057.Text) Then
+        If Not Decimal.TryParse(J0057.Text, Nothing) Then
             J0057.Text = 0
             If errflg = False Then
                 errflg = True
@@ -224,7 +224,7 @@ Partial Public Class J08021画
 
         'J0071
         J0071.Text = StrConv(J0071.Text, VbStrConv.Narrow) '半角変換
-        If Not IsNumeric(J0071.Text) Then
+        If Not Decimal.TryParse(J0071.Text, Nothing) Then
             J0071.Text = 0
             If errflg = False Then
                 errflg = True
@@ -236,7 +236,7 @@ Partial Public Class J08021画
 
         'J0072
         J0072.Text = StrConv(J0072.Text, VbStrConv.Narrow) '半角変換
-        If Not IsNumeric(J0072.Text) Then
+        If Not Decimal.TryParse(J0072.Text, Nothing) Then
             J0072.Text = 0
             If errflg = False Then
                 errflg = True
@@ -248,7 +248,7 @@ Partial Public Class J08021画
 
         'J0075
         J0075.Text = StrConv(J0075.Text, VbStrConv.Narrow) '半角変換
-        If Not IsNumeric(J0075.Text) Then
+        If Not Decimal.TryParse(J0075.Text, Nothing) Then
             J0075.Text = 0
             If errflg = False Then
                 errflg = True
@@ -260,7 +260,7 @@ Partial Public Class J08021画
 
         'J0076
         J0076.Text = StrConv(J0076.Text, VbStrConv.Narrow) '半角変換
-        If Not IsNumeric(J0076.Text) Then
+        If Not Decimal.TryParse(J0076.Text, Nothing) Then
             J0076.Text = 0
             If errflg = False Then
                 errflg = True
@@ -272,7 +272,7 @@ Partial Public Class J08021画
 
         'J0091
         J0091.Text = StrConv(J0091.Text, VbStrConv.Narrow) '半角変換
-        If Not IsNumeric(J0091.Text) Then
+        If Not Decimal.TryParse(J0091.Text, Nothing) Then
             J0091.Text = 0
             If errflg = False Then
                 errflg = True
@@ -284,7 +284,7 @@ Partial Public Class J08021画
 
         'J0092
         J0092.Text = StrConv(J0092.Text, VbStrConv.Narrow) '半角変換
-        If Not IsNumeric(J0092.Text) Then
+        If Not Decimal.TryParse(J0092.Text, Nothing) Then
             J0092.Text = 0
             If errflg = False Then
                 errflg = True
@@ -296,7 +296,7 @@ Partial Public Class J08021画
 
         'J0095
         J0095.Text = StrConv(J0095.Text, VbStrConv.Narrow) '半角変換
-        If Not IsNumeric(J0095.Text) Then
+        If Not Decimal.TryParse(J0095.Text, Nothing) Then
             J0095.Text = 0
             If errflg = False Then
                 errflg = True
@@ -308,7 +308,7 @@ Partial Public Class J08021画
 
         'J0096
         J0096.Text = StrConv(J0096.Text, VbStrConv.Narrow) '半角変換
-        If Not IsNumeric(J0096.Text) Then
+        If Not Decimal.TryParse(J0096.Text, Nothing) Then
             J0096.Text = 0
             If errflg = False Then
                 errflg = True
@@ -320,7 +320,7 @@ Partial Public Class J08021画
 
         'J0111
         J0111.Text = StrConv(J0111.Text, VbStrConv.Narrow) '半角変換
-        If Not IsNumeric(J0111.Text) Then
+        If Not Decimal.TryParse(J0111.Text, Nothing) Then
             J0111.Text = 0
             If errflg = False Then
                 errflg = True
@@ -332,7 +332,7 @@ Partial Public Class J08021画
 
         'J0112
         J0112.Text = StrConv(J0112.Text, VbStrConv.Narrow) '半角変換
-        If Not IsNumeric(J0112.Text) Then
+        If Not Decimal.TryParse(J0112.Text, Nothing) Then
             J0112.Text = 0
             If errflg = False Then
                 errflg = True
@@ -344,7 +344,7 @@ Partial Public Class J08021画
 
         'J0115
         J0115.Text = StrConv(J0115.Text, VbStrConv.Narrow) '半角変換
-        If Not IsNumeric(J0115.Text) Then
+        If Not Decimal.TryParse(J0115.Text, Nothing) Then
             J0115.Text = 0
             If errflg = False Then
                 errflg = True
@@ -356,7 +356,7 @@ Partial Public Class J08021画
 
         'J0116
         J0116.Text = StrConv(J0116.Text, VbStrConv.Narrow) '半角変換
-        If Not IsNumeric(J0116.Text) Then
+        If Not Decimal.TryParse(J0116.Text, Nothing) Then
             J0116.Text = 0
             If errflg = False Then
                 errflg = True
@@ -368,7 +368,7 @@ Partial Public Class J08021画
 
         'J0131
         J0131.Text = StrConv(J0131.Text, VbStrConv.Narrow) '半角変換
-        If Not IsNumeric(J0131.Text) Then
+        If Not Decimal.TryParse(J0131.Text, Nothing) Then
             J0131.Text = 0
             If errflg = False Then
                 errflg = True
@@ -380,7 +380,7 @@ Partial Public Class J08021画
 
         'J0132
         J0132.Text = StrConv(J0132.Text, VbStrConv.Narrow) '半角変換
-        If Not IsNumeric(J0132.Text) Then
+        If Not Decimal.TryParse(J0132.Text, Nothing) Then
             J0132.Text = 0
             If errflg = False Then
                 errflg = True
@@ -392,7 +392,7 @@ Partial Public Class J08021画
 
         'J0135
         J0135.Text = StrConv(J0135.Text, VbStrConv.Narrow) '半角変換
-        If Not IsNumeric(J0135.Text) Then
+        If Not Decimal.TryParse(J0135.Text, Nothing) Then
             J0135.Text = 0
             If errflg = False Then
                 errflg = True
@@ -404,7 +404,7 @@ Partial Public Class J08021画
 
         'J0136
         J0136.Text = StrConv(J0136.Text, VbStrConv.Narrow) '半角変換
-        If Not IsNumeric(J0136.Text) Then
+        If Not Decimal.TryParse(J0136.Text, Nothing) Then
             J0136.Text = 0
             If errflg = False Then
                 errflg = True
@@ -416,7 +416,7 @@ Partial Public Class J08021画
 
         'J0137
         J0137.Text = StrConv(J0137.Text, VbStrConv.Narrow) '半角変換
-        If Not IsNumeric(J0137.Text) Then
+        If Not Decimal.TryParse(J0137.Text, Nothing) Then
             J0137.Text = 0
             If errflg = False Then
                 errflg = True
@@ -428,7 +428,7 @@ Partial Public Class J08021画
 
         'J0141
         J0141.Text = StrConv(J0141.Text, VbStrConv.Narrow) '半角変換
-        If Not IsNumeric(J0141.Text) Then
+        If Not Decimal.TryParse(J0141.Text, Nothing) Then
             J0141.Text = 0
             If errflg = False Then
                 errflg = True
@@ -440,7 +440,7 @@ Partial Public Class J08021画
 
         'J0142
         J0142.Text = StrConv(J0142.Text, VbStrConv.Narrow) '半角変換
-        If Not IsNumeric(J0142.Text) Then
+        If Not Decimal.TryParse(J0142.Text, Nothing) Then
             J0142.Text = 0
             If errflg = False Then
                 errflg = True
@@ -452,7 +452,7 @@ Partial Public Class J08021画
 
         'J0145
         J0145.Text = StrConv(J0145.Text, VbStrConv.Narrow) '半角変換
-        If Not IsNumeric(J0145.Text) Then
+        If Not Decimal.TryParse(J0145.Text, Nothing) Then
             J0145.Text = 0
             If errflg = False Then
                 errflg = True
@@ -464,7 +464,7 @@ Partial Public Class J08021画
 
         'J0146
         J0146.Text = StrConv(J0146.Text, VbStrConv.Narrow) '半角変換
-        If Not IsNumeric(J0146.Text) Then
+        If Not Decimal.TryParse(J0146.Text, Nothing) Then
             J0146.Text = 0
             If errflg = False Then
                 errflg = True
@@ -476,7 +476,7 @@ Partial Public Class J08021画
 
         'J0147
         J0147.Text = StrConv(J0147.Text, VbStrConv.Narrow) '半角変換
-        If Not IsNumeric(J0147.Text) Then
+        If Not Decimal.TryParse(J0147.Text, Nothing) Then
             J0147.Text = 0
             If errflg = False Then
                 errflg = True
@@ -488,7 +488,7 @@ Partial Public Class J08021画
 
         'J0161
         J0161.Text = StrConv(J0161.Text, VbStrConv.Narrow) '半角変換
-        If Not IsNumeric(J0161.Text) Then
+        If Not Decimal.TryParse(J0161.Text, Nothing) Then
             J0161.Text = 0
             If errflg = False Then
                 errflg = True
@@ -500,7 +500,7 @@ Partial Public Class J08021画
 
         'J0162
         J0162.Text = StrConv(J0162.Text, VbStrConv.Narrow) '半角変換
-        If Not IsNumeric(J0162.Text) Then
+        If Not Decimal.TryParse(J0162.Text, Nothing) Then
             J0162.Text = 0
             If errflg = False Then
                 errflg = True
@@ -512,7 +512,7 @@ Partial Public Class J08021画
 
         'J0165
         J0165.Text = StrConv(J0165.Text, VbStrConv.Narrow) '半角変換
-        If Not IsNumeric(J0165.Text) Then
+        If Not Decimal.TryParse(J0165.Text, Nothing) Then
             J0165.Text = 0
             If errflg = False Then
                 errflg = True
@@ -524,7 +524,7 @@ Partial Public Class J08021画
 
         ' J0166
         J0166.Text = StrConv(J0166.Text, VbStrConv.Narrow) '半角変換
-        If Not IsNumeric(J0166.Text) Then
+        If Not Decimal.TryParse(J0166.Text, Nothing) Then
             J0166.Text = 0
             If errflg = False Then
                 errflg = True
@@ -536,7 +536,7 @@ Partial Public Class J08021画
 
         ' J0167
         J0167.Text = StrConv(J0167.Text, VbStrConv.Narrow) '半角変換
-        If Not IsNumeric(J0167.Text) Then
+        If Not Decimal.TryParse(J0167.Text, Nothing) Then
             J0167.Text = 0
             If errflg = False Then
                 errflg = True
@@ -548,7 +548,7 @@ Partial Public Class J08021画
 
         'J0171
         J0171.Text = StrConv(J0171.Text, VbStrConv.Narrow) '半角変換
-        If Not IsNumeric(J0171.Text) Then
+        If Not Decimal.TryParse(J0171.Text, Nothing) Then
             J0171.Text = 0
             If errflg = False Then
                 errflg = True
@@ -560,7 +560,7 @@ Partial Public Class J08021画
 
         'J0172
         J0172.Text = StrConv(J0172.Text, VbStrConv.Narrow) '半角変換
-        If Not IsNumeric(J0172.Text) Then
+        If Not Decimal.TryParse(J0172.Text, Nothing) Then
             J0172.Text = 0
             If errflg = False Then
                 errflg = True
@@ -572,7 +572,7 @@ Partial Public Class J08021画
 
         'J0175
         J0175.Text = StrConv(J0175.Text, VbStrConv.Narrow) '半角変換
-        If Not IsNumeric(J0175.Text) Then
+        If Not Decimal.TryParse(J0175.Text, Nothing) Then
             J0175.Text = 0
             If errflg = False Then
                 errflg = True
@@ -584,7 +584,7 @@ Partial Public Class J08021画
 
         ' J0176
         J0176.Text = StrConv(J0176.Text, VbStrConv.Narrow) '半角変換
-        If Not IsNumeric(J0176.Text) Then
+        If Not Decimal.TryParse(J0176.Text, Nothing) Then
             J0176.Text = 0
             If errflg = False Then
                 errflg = True
@@ -596,7 +596,7 @@ Partial Public Class J08021画
 
         ' J0177
         J0177.Text = StrConv(J0177.Text, VbStrConv.Narrow) '半角変換
-        If Not IsNumeric(J0177.Text) Then
+        If Not Decimal.TryParse(J0177.Text, Nothing) Then
             J0177.Text = 0
             If errflg = False Then
                 errflg = True

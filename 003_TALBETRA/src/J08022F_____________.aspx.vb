@@ -28,12 +28,12 @@ Partial Public Class J08022F画
         '---  計画１：数量・数量 ------------------------------------------------------------
 
         J001101.Text = StrConv(J001101.Text, VbStrConv.Narrow, 0)
-        ' The text was narrowed on the previous line, so what reaches IsNumeric and Decimal.Parse
+        ' The text was narrowed on the previous line, so what reaches Decimal.TryParse and Decimal.Parse
         ' is half-width. Decimal.Parse reads ASCII digits, and a full-width entry such as "１，２３４"
         ' has already become "1,234" here. An empty box fails this test, so a blank box is treated
         ' like a non-number: it is set to 0 and the whole check returns False. On the next submit
         ' that 0 passes, so a box left blank is accepted as zero the second time.
-        If Not IsNumeric(J001101.Text) Then
+        If Not Decimal.TryParse(J001101.Text, Nothing) Then
             ' Assigns the Integer 0 to a String property, which Visual Basic converts to "0". The
             ' user's original entry is discarded rather than kept for correction. "0" is also what
             ' the format below produces for zero, so a replaced box looks the same as one where 0
@@ -59,11 +59,11 @@ Partial Public Class J08022F画
         End If
 
         ' Each block below repeats the J001101 block with only the box changed. When adding or
-        ' moving a box, keep its narrowing line, the IsNumeric test, the focus capture guarded by
+        ' moving a box, keep its narrowing line, the Decimal.TryParse test, the focus capture guarded by
         ' blnSetFocus and the formatting line together. Place the block where the box should rank
         ' for focus, because position decides which failing box the cursor goes to.
         J001201.Text = StrConv(J001201.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001201.Text) Then
+        If Not Decimal.TryParse(J001201.Text, Nothing) Then
             J001201.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -76,7 +76,7 @@ Partial Public Class J08022F画
         ' The row goes from the J0012 box straight to the J0014 box; the same gap appears in every
         ' row.
         J001401.Text = StrConv(J001401.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001401.Text) Then
+        If Not Decimal.TryParse(J001401.Text, Nothing) Then
             J001401.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -87,7 +87,7 @@ Partial Public Class J08022F画
         End If
 
         J001501.Text = StrConv(J001501.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001501.Text) Then
+        If Not Decimal.TryParse(J001501.Text, Nothing) Then
             J001501.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -98,7 +98,7 @@ Partial Public Class J08022F画
         End If
 
         J001601.Text = StrConv(J001601.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001601.Text) Then
+        If Not Decimal.TryParse(J001601.Text, Nothing) Then
             J001601.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -111,7 +111,7 @@ Partial Public Class J08022F画
         ' Second row. From here the suffix rises by one per row while the box order within a row
         ' stays the same as in the first row.
         J001102.Text = StrConv(J001102.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001102.Text) Then
+        If Not Decimal.TryParse(J001102.Text, Nothing) Then
             J001102.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -122,7 +122,7 @@ Partial Public Class J08022F画
         End If
 
         J001202.Text = StrConv(J001202.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001202.Text) Then
+        If Not Decimal.TryParse(J001202.Text, Nothing) Then
             J001202.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -133,7 +133,7 @@ Partial Public Class J08022F画
         End If
 
         J001402.Text = StrConv(J001402.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001402.Text) Then
+        If Not Decimal.TryParse(J001402.Text, Nothing) Then
             J001402.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -144,7 +144,7 @@ Partial Public Class J08022F画
         End If
 
         J001502.Text = StrConv(J001502.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001502.Text) Then
+        If Not Decimal.TryParse(J001502.Text, Nothing) Then
             J001502.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -155,7 +155,7 @@ Partial Public Class J08022F画
         End If
 
         J001602.Text = StrConv(J001602.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001602.Text) Then
+        If Not Decimal.TryParse(J001602.Text, Nothing) Then
             J001602.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -166,7 +166,7 @@ Partial Public Class J08022F画
         End If
 
         J001103.Text = StrConv(J001103.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001103.Text) Then
+        If Not Decimal.TryParse(J001103.Text, Nothing) Then
             J001103.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -177,7 +177,7 @@ Partial Public Class J08022F画
         End If
 
         J001203.Text = StrConv(J001203.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001203.Text) Then
+        If Not Decimal.TryParse(J001203.Text, Nothing) Then
             J001203.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -188,7 +188,7 @@ Partial Public Class J08022F画
         End If
 
         J001403.Text = StrConv(J001403.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001403.Text) Then
+        If Not Decimal.TryParse(J001403.Text, Nothing) Then
             J001403.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -199,7 +199,7 @@ Partial Public Class J08022F画
         End If
 
         J001503.Text = StrConv(J001503.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001503.Text) Then
+        If Not Decimal.TryParse(J001503.Text, Nothing) Then
             J001503.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -210,7 +210,7 @@ Partial Public Class J08022F画
         End If
 
         J001603.Text = StrConv(J001603.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001603.Text) Then
+        If Not Decimal.TryParse(J001603.Text, Nothing) Then
             J001603.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -221,7 +221,7 @@ Partial Public Class J08022F画
         End If
 
         J001104.Text = StrConv(J001104.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001104.Text) Then
+        If Not Decimal.TryParse(J001104.Text, Nothing) Then
             J001104.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -232,7 +232,7 @@ Partial Public Class J08022F画
         End If
 
         J001204.Text = StrConv(J001204.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001204.Text) Then
+        If Not Decimal.TryParse(J001204.Text, Nothing) Then
             J001204.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -243,7 +243,7 @@ Partial Public Class J08022F画
         End If
 
         J001404.Text = StrConv(J001404.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001404.Text) Then
+        If Not Decimal.TryParse(J001404.Text, Nothing) Then
             J001404.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -254,7 +254,7 @@ Partial Public Class J08022F画
         End If
 
         J001504.Text = StrConv(J001504.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001504.Text) Then
+        If Not Decimal.TryParse(J001504.Text, Nothing) Then
             J001504.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -265,7 +265,7 @@ Partial Public Class J08022F画
         End If
 
         J001604.Text = StrConv(J001604.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001604.Text) Then
+        If Not Decimal.TryParse(J001604.Text, Nothing) Then
             J001604.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -276,7 +276,7 @@ Partial Public Class J08022F画
         End If
 
         J001105.Text = StrConv(J001105.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001105.Text) Then
+        If Not Decimal.TryParse(J001105.Text, Nothing) Then
             J001105.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -287,7 +287,7 @@ Partial Public Class J08022F画
         End If
 
         J001205.Text = StrConv(J001205.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001205.Text) Then
+        If Not Decimal.TryParse(J001205.Text, Nothing) Then
             J001205.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -298,7 +298,7 @@ Partial Public Class J08022F画
         End If
 
         J001405.Text = StrConv(J001405.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001405.Text) Then
+        If Not Decimal.TryParse(J001405.Text, Nothing) Then
             J001405.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -309,7 +309,7 @@ Partial Public Class J08022F画
         End If
 
         J001505.Text = StrConv(J001505.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001505.Text) Then
+        If Not Decimal.TryParse(J001505.Text, Nothing) Then
             J001505.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -320,7 +320,7 @@ Partial Public Class J08022F画
         End If
 
         J001605.Text = StrConv(J001605.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001605.Text) Then
+        If Not Decimal.TryParse(J001605.Text, Nothing) Then
             J001605.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -331,7 +331,7 @@ Partial Public Class J08022F画
         End If
 
         J001106.Text = StrConv(J001106.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001106.Text) Then
+        If Not Decimal.TryParse(J001106.Text, Nothing) Then
             J001106.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -342,7 +342,7 @@ Partial Public Class J08022F画
         End If
 
         J001206.Text = StrConv(J001206.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001206.Text) Then
+        If Not Decimal.TryParse(J001206.Text, Nothing) Then
             J001206.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -353,7 +353,7 @@ Partial Public Class J08022F画
         End If
 
         J001406.Text = StrConv(J001406.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001406.Text) Then
+        If Not Decimal.TryParse(J001406.Text, Nothing) Then
             J001406.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -364,7 +364,7 @@ Partial Public Class J08022F画
         End If
 
         J001506.Text = StrConv(J001506.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001506.Text) Then
+        If Not Decimal.TryParse(J001506.Text, Nothing) Then
             J001506.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -375,7 +375,7 @@ Partial Public Class J08022F画
         End If
 
         J001606.Text = StrConv(J001606.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001606.Text) Then
+        If Not Decimal.TryParse(J001606.Text, Nothing) Then
             J001606.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -386,7 +386,7 @@ Partial Public Class J08022F画
         End If
 
         J001107.Text = StrConv(J001107.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001107.Text) Then
+        If Not Decimal.TryParse(J001107.Text, Nothing) Then
             J001107.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -397,7 +397,7 @@ Partial Public Class J08022F画
         End If
 
         J001207.Text = StrConv(J001207.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001207.Text) Then
+        If Not Decimal.TryParse(J001207.Text, Nothing) Then
             J001207.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -408,7 +408,7 @@ Partial Public Class J08022F画
         End If
 
         J001407.Text = StrConv(J001407.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001407.Text) Then
+        If Not Decimal.TryParse(J001407.Text, Nothing) Then
             J001407.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -419,7 +419,7 @@ Partial Public Class J08022F画
         End If
 
         J001507.Text = StrConv(J001507.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001507.Text) Then
+        If Not Decimal.TryParse(J001507.Text, Nothing) Then
             J001507.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -430,7 +430,7 @@ Partial Public Class J08022F画
         End If
 
         J001607.Text = StrConv(J001607.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001607.Text) Then
+        If Not Decimal.TryParse(J001607.Text, Nothing) Then
             J001607.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -441,7 +441,7 @@ Partial Public Class J08022F画
         End If
 
         J001108.Text = StrConv(J001108.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001108.Text) Then
+        If Not Decimal.TryParse(J001108.Text, Nothing) Then
             J001108.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -452,7 +452,7 @@ Partial Public Class J08022F画
         End If
 
         J001208.Text = StrConv(J001208.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001208.Text) Then
+        If Not Decimal.TryParse(J001208.Text, Nothing) Then
             J001208.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -463,7 +463,7 @@ Partial Public Class J08022F画
         End If
 
         J001408.Text = StrConv(J001408.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001408.Text) Then
+        If Not Decimal.TryParse(J001408.Text, Nothing) Then
             J001408.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -474,7 +474,7 @@ Partial Public Class J08022F画
         End If
 
         J001508.Text = StrConv(J001508.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001508.Text) Then
+        If Not Decimal.TryParse(J001508.Text, Nothing) Then
             J001508.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -485,7 +485,7 @@ Partial Public Class J08022F画
         End If
 
         J001608.Text = StrConv(J001608.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001608.Text) Then
+        If Not Decimal.TryParse(J001608.Text, Nothing) Then
             J001608.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -496,7 +496,7 @@ Partial Public Class J08022F画
         End If
 
         J001109.Text = StrConv(J001109.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001109.Text) Then
+        If Not Decimal.TryParse(J001109.Text, Nothing) Then
             J001109.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -507,7 +507,7 @@ Partial Public Class J08022F画
         End If
 
         J001209.Text = StrConv(J001209.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001209.Text) Then
+        If Not Decimal.TryParse(J001209.Text, Nothing) Then
             J001209.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -518,7 +518,7 @@ Partial Public Class J08022F画
         End If
 
         J001409.Text = StrConv(J001409.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001409.Text) Then
+        If Not Decimal.TryParse(J001409.Text, Nothing) Then
             J001409.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -529,7 +529,7 @@ Partial Public Class J08022F画
         End If
 
         J001509.Text = StrConv(J001509.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001509.Text) Then
+        If Not Decimal.TryParse(J001509.Text, Nothing) Then
             J001509.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -540,7 +540,7 @@ Partial Public Class J08022F画
         End If
 
         J001609.Text = StrConv(J001609.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001609.Text) Then
+        If Not Decimal.TryParse(J001609.Text, Nothing) Then
             J001609.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -551,7 +551,7 @@ Partial Public Class J08022F画
         End If
 
         J001110.Text = StrConv(J001110.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001110.Text) Then
+        If Not Decimal.TryParse(J001110.Text, Nothing) Then
             J001110.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -562,7 +562,7 @@ Partial Public Class J08022F画
         End If
 
         J001210.Text = StrConv(J001210.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001210.Text) Then
+        If Not Decimal.TryParse(J001210.Text, Nothing) Then
             J001210.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -573,7 +573,7 @@ Partial Public Class J08022F画
         End If
 
         J001410.Text = StrConv(J001410.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001410.Text) Then
+        If Not Decimal.TryParse(J001410.Text, Nothing) Then
             J001410.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -584,7 +584,7 @@ Partial Public Class J08022F画
         End If
 
         J001510.Text = StrConv(J001510.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001510.Text) Then
+        If Not Decimal.TryParse(J001510.Text, Nothing) Then
             J001510.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -595,7 +595,7 @@ Partial Public Class J08022F画
         End If
 
         J001610.Text = StrConv(J001610.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001610.Text) Then
+        If Not Decimal.TryParse(J001610.Text, Nothing) Then
             J001610.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -606,7 +606,7 @@ Partial Public Class J08022F画
         End If
 
         J001111.Text = StrConv(J001111.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001111.Text) Then
+        If Not Decimal.TryParse(J001111.Text, Nothing) Then
             J001111.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -617,7 +617,7 @@ Partial Public Class J08022F画
         End If
 
         J001211.Text = StrConv(J001211.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001211.Text) Then
+        If Not Decimal.TryParse(J001211.Text, Nothing) Then
             J001211.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -628,7 +628,7 @@ Partial Public Class J08022F画
         End If
 
         J001411.Text = StrConv(J001411.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001411.Text) Then
+        If Not Decimal.TryParse(J001411.Text, Nothing) Then
             J001411.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -639,7 +639,7 @@ Partial Public Class J08022F画
         End If
 
         J001511.Text = StrConv(J001511.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001511.Text) Then
+        If Not Decimal.TryParse(J001511.Text, Nothing) Then
             J001511.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -650,7 +650,7 @@ Partial Public Class J08022F画
         End If
 
         J001611.Text = StrConv(J001611.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001611.Text) Then
+        If Not Decimal.TryParse(J001611.Text, Nothing) Then
             J001611.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -661,7 +661,7 @@ Partial Public Class J08022F画
         End If
 
         J001112.Text = StrConv(J001112.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001112.Text) Then
+        If Not Decimal.TryParse(J001112.Text, Nothing) Then
             J001112.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -672,7 +672,7 @@ Partial Public Class J08022F画
         End If
 
         J001212.Text = StrConv(J001212.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001212.Text) Then
+        If Not Decimal.TryParse(J001212.Text, Nothing) Then
             J001212.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -683,7 +683,7 @@ Partial Public Class J08022F画
         End If
 
         J001412.Text = StrConv(J001412.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001412.Text) Then
+        If Not Decimal.TryParse(J001412.Text, Nothing) Then
             J001412.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -694,7 +694,7 @@ Partial Public Class J08022F画
         End If
 
         J001512.Text = StrConv(J001512.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001512.Text) Then
+        If Not Decimal.TryParse(J001512.Text, Nothing) Then
             J001512.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -705,7 +705,7 @@ Partial Public Class J08022F画
         End If
 
         J001612.Text = StrConv(J001612.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001612.Text) Then
+        If Not Decimal.TryParse(J001612.Text, Nothing) Then
             J001612.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -716,7 +716,7 @@ Partial Public Class J08022F画
         End If
 
         J001113.Text = StrConv(J001113.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001113.Text) Then
+        If Not Decimal.TryParse(J001113.Text, Nothing) Then
             J001113.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -727,7 +727,7 @@ Partial Public Class J08022F画
         End If
 
         J001213.Text = StrConv(J001213.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001213.Text) Then
+        If Not Decimal.TryParse(J001213.Text, Nothing) Then
             J001213.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -738,7 +738,7 @@ Partial Public Class J08022F画
         End If
 
         J001413.Text = StrConv(J001413.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001413.Text) Then
+        If Not Decimal.TryParse(J001413.Text, Nothing) Then
             J001413.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -749,7 +749,7 @@ Partial Public Class J08022F画
         End If
 
         J001513.Text = StrConv(J001513.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001513.Text) Then
+        If Not Decimal.TryParse(J001513.Text, Nothing) Then
             J001513.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -760,7 +760,7 @@ Partial Public Class J08022F画
         End If
 
         J001613.Text = StrConv(J001613.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001613.Text) Then
+        If Not Decimal.TryParse(J001613.Text, Nothing) Then
             J001613.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -771,7 +771,7 @@ Partial Public Class J08022F画
         End If
 
         J001114.Text = StrConv(J001114.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001114.Text) Then
+        If Not Decimal.TryParse(J001114.Text, Nothing) Then
             J001114.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -782,7 +782,7 @@ Partial Public Class J08022F画
         End If
 
         J001214.Text = StrConv(J001214.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001214.Text) Then
+        If Not Decimal.TryParse(J001214.Text, Nothing) Then
             J001214.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -793,7 +793,7 @@ Partial Public Class J08022F画
         End If
 
         J001414.Text = StrConv(J001414.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001414.Text) Then
+        If Not Decimal.TryParse(J001414.Text, Nothing) Then
             J001414.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -804,7 +804,7 @@ Partial Public Class J08022F画
         End If
 
         J001514.Text = StrConv(J001514.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001514.Text) Then
+        If Not Decimal.TryParse(J001514.Text, Nothing) Then
             J001514.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -815,7 +815,7 @@ Partial Public Class J08022F画
         End If
 
         J001614.Text = StrConv(J001614.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001614.Text) Then
+        If Not Decimal.TryParse(J001614.Text, Nothing) Then
             J001614.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -829,7 +829,7 @@ Partial Public Class J08022F画
         ' box with these suffixes is checked. Rows 01 to 14 have five boxes each, so the method
         ' covers 126 boxes in all.
         J001115.Text = StrConv(J001115.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001115.Text) Then
+        If Not Decimal.TryParse(J001115.Text, Nothing) Then
             J001115.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -840,7 +840,7 @@ Partial Public Class J08022F画
         End If
 
         J001215.Text = StrConv(J001215.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001215.Text) Then
+        If Not Decimal.TryParse(J001215.Text, Nothing) Then
             J001215.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -851,7 +851,7 @@ Partial Public Class J08022F画
         End If
 
         J001415.Text = StrConv(J001415.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001415.Text) Then
+        If Not Decimal.TryParse(J001415.Text, Nothing) Then
             J001415.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -862,7 +862,7 @@ Partial Public Class J08022F画
         End If
 
         J001515.Text = StrConv(J001515.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001515.Text) Then
+        If Not Decimal.TryParse(J001515.Text, Nothing) Then
             J001515.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -873,7 +873,7 @@ Partial Public Class J08022F画
         End If
 
         J001116.Text = StrConv(J001116.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001116.Text) Then
+        If Not Decimal.TryParse(J001116.Text, Nothing) Then
             J001116.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -884,7 +884,7 @@ Partial Public Class J08022F画
         End If
 
         J001216.Text = StrConv(J001216.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001216.Text) Then
+        If Not Decimal.TryParse(J001216.Text, Nothing) Then
             J001216.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -895,7 +895,7 @@ Partial Public Class J08022F画
         End If
 
         J001416.Text = StrConv(J001416.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001416.Text) Then
+        If Not Decimal.TryParse(J001416.Text, Nothing) Then
             J001416.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -906,7 +906,7 @@ Partial Public Class J08022F画
         End If
 
         J001516.Text = StrConv(J001516.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001516.Text) Then
+        If Not Decimal.TryParse(J001516.Text, Nothing) Then
             J001516.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -917,7 +917,7 @@ Partial Public Class J08022F画
         End If
 
         J001117.Text = StrConv(J001117.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001117.Text) Then
+        If Not Decimal.TryParse(J001117.Text, Nothing) Then
             J001117.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -928,7 +928,7 @@ Partial Public Class J08022F画
         End If
 
         J001217.Text = StrConv(J001217.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001217.Text) Then
+        If Not Decimal.TryParse(J001217.Text, Nothing) Then
             J001217.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -939,7 +939,7 @@ Partial Public Class J08022F画
         End If
 
         J001417.Text = StrConv(J001417.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001417.Text) Then
+        If Not Decimal.TryParse(J001417.Text, Nothing) Then
             J001417.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -950,7 +950,7 @@ Partial Public Class J08022F画
         End If
 
         J001517.Text = StrConv(J001517.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001517.Text) Then
+        If Not Decimal.TryParse(J001517.Text, Nothing) Then
             J001517.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -961,7 +961,7 @@ Partial Public Class J08022F画
         End If
 
         J001118.Text = StrConv(J001118.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001118.Text) Then
+        If Not Decimal.TryParse(J001118.Text, Nothing) Then
             J001118.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -972,7 +972,7 @@ Partial Public Class J08022F画
         End If
 
         J001218.Text = StrConv(J001218.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001218.Text) Then
+        If Not Decimal.TryParse(J001218.Text, Nothing) Then
             J001218.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -983,7 +983,7 @@ Partial Public Class J08022F画
         End If
 
         J001418.Text = StrConv(J001418.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001418.Text) Then
+        If Not Decimal.TryParse(J001418.Text, Nothing) Then
             J001418.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -994,7 +994,7 @@ Partial Public Class J08022F画
         End If
 
         J001518.Text = StrConv(J001518.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001518.Text) Then
+        If Not Decimal.TryParse(J001518.Text, Nothing) Then
             J001518.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -1005,7 +1005,7 @@ Partial Public Class J08022F画
         End If
 
         J001119.Text = StrConv(J001119.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001119.Text) Then
+        If Not Decimal.TryParse(J001119.Text, Nothing) Then
             J001119.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -1016,7 +1016,7 @@ Partial Public Class J08022F画
         End If
 
         J001219.Text = StrConv(J001219.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001219.Text) Then
+        If Not Decimal.TryParse(J001219.Text, Nothing) Then
             J001219.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -1027,7 +1027,7 @@ Partial Public Class J08022F画
         End If
 
         J001419.Text = StrConv(J001419.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001419.Text) Then
+        If Not Decimal.TryParse(J001419.Text, Nothing) Then
             J001419.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -1038,7 +1038,7 @@ Partial Public Class J08022F画
         End If
 
         J001519.Text = StrConv(J001519.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001519.Text) Then
+        If Not Decimal.TryParse(J001519.Text, Nothing) Then
             J001519.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -1049,7 +1049,7 @@ Partial Public Class J08022F画
         End If
 
         J001120.Text = StrConv(J001120.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001120.Text) Then
+        If Not Decimal.TryParse(J001120.Text, Nothing) Then
             J001120.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -1060,7 +1060,7 @@ Partial Public Class J08022F画
         End If
 
         J001220.Text = StrConv(J001220.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001220.Text) Then
+        If Not Decimal.TryParse(J001220.Text, Nothing) Then
             J001220.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -1071,7 +1071,7 @@ Partial Public Class J08022F画
         End If
 
         J001420.Text = StrConv(J001420.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001420.Text) Then
+        If Not Decimal.TryParse(J001420.Text, Nothing) Then
             J001420.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -1082,7 +1082,7 @@ Partial Public Class J08022F画
         End If
 
         J001520.Text = StrConv(J001520.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001520.Text) Then
+        If Not Decimal.TryParse(J001520.Text, Nothing) Then
             J001520.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -1093,7 +1093,7 @@ Partial Public Class J08022F画
         End If
 
         J001121.Text = StrConv(J001121.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001121.Text) Then
+        If Not Decimal.TryParse(J001121.Text, Nothing) Then
             J001121.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -1104,7 +1104,7 @@ Partial Public Class J08022F画
         End If
 
         J001221.Text = StrConv(J001221.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001221.Text) Then
+        If Not Decimal.TryParse(J001221.Text, Nothing) Then
             J001221.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -1115,7 +1115,7 @@ Partial Public Class J08022F画
         End If
 
         J001421.Text = StrConv(J001421.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001421.Text) Then
+        If Not Decimal.TryParse(J001421.Text, Nothing) Then
             J001421.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -1126,7 +1126,7 @@ Partial Public Class J08022F画
         End If
 
         J001521.Text = StrConv(J001521.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001521.Text) Then
+        If Not Decimal.TryParse(J001521.Text, Nothing) Then
             J001521.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -1137,7 +1137,7 @@ Partial Public Class J08022F画
         End If
 
         J001122.Text = StrConv(J001122.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001122.Text) Then
+        If Not Decimal.TryParse(J001122.Text, Nothing) Then
             J001122.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -1148,7 +1148,7 @@ Partial Public Class J08022F画
         End If
 
         J001222.Text = StrConv(J001222.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001222.Text) Then
+        If Not Decimal.TryParse(J001222.Text, Nothing) Then
             J001222.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -1159,7 +1159,7 @@ Partial Public Class J08022F画
         End If
 
         J001422.Text = StrConv(J001422.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001422.Text) Then
+        If Not Decimal.TryParse(J001422.Text, Nothing) Then
             J001422.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -1170,7 +1170,7 @@ Partial Public Class J08022F画
         End If
 
         J001522.Text = StrConv(J001522.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001522.Text) Then
+        If Not Decimal.TryParse(J001522.Text, Nothing) Then
             J001522.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -1181,7 +1181,7 @@ Partial Public Class J08022F画
         End If
 
         J001123.Text = StrConv(J001123.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001123.Text) Then
+        If Not Decimal.TryParse(J001123.Text, Nothing) Then
             J001123.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -1192,7 +1192,7 @@ Partial Public Class J08022F画
         End If
 
         J001223.Text = StrConv(J001223.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001223.Text) Then
+        If Not Decimal.TryParse(J001223.Text, Nothing) Then
             J001223.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -1203,7 +1203,7 @@ Partial Public Class J08022F画
         End If
 
         J001423.Text = StrConv(J001423.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001423.Text) Then
+        If Not Decimal.TryParse(J001423.Text, Nothing) Then
             J001423.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -1214,7 +1214,7 @@ Partial Public Class J08022F画
         End If
 
         J001523.Text = StrConv(J001523.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001523.Text) Then
+        If Not Decimal.TryParse(J001523.Text, Nothing) Then
             J001523.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -1225,7 +1225,7 @@ Partial Public Class J08022F画
         End If
 
         J001124.Text = StrConv(J001124.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001124.Text) Then
+        If Not Decimal.TryParse(J001124.Text, Nothing) Then
             J001124.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -1236,7 +1236,7 @@ Partial Public Class J08022F画
         End If
 
         J001224.Text = StrConv(J001224.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001224.Text) Then
+        If Not Decimal.TryParse(J001224.Text, Nothing) Then
             J001224.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -1247,7 +1247,7 @@ Partial Public Class J08022F画
         End If
 
         J001424.Text = StrConv(J001424.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001424.Text) Then
+        If Not Decimal.TryParse(J001424.Text, Nothing) Then
             J001424.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -1258,7 +1258,7 @@ Partial Public Class J08022F画
         End If
 
         J001524.Text = StrConv(J001524.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001524.Text) Then
+        If Not Decimal.TryParse(J001524.Text, Nothing) Then
             J001524.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -1269,7 +1269,7 @@ Partial Public Class J08022F画
         End If
 
         J001125.Text = StrConv(J001125.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001125.Text) Then
+        If Not Decimal.TryParse(J001125.Text, Nothing) Then
             J001125.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -1280,7 +1280,7 @@ Partial Public Class J08022F画
         End If
 
         J001225.Text = StrConv(J001225.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001225.Text) Then
+        If Not Decimal.TryParse(J001225.Text, Nothing) Then
             J001225.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -1291,7 +1291,7 @@ Partial Public Class J08022F画
         End If
 
         J001425.Text = StrConv(J001425.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001425.Text) Then
+        If Not Decimal.TryParse(J001425.Text, Nothing) Then
             J001425.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -1302,7 +1302,7 @@ Partial Public Class J08022F画
         End If
 
         J001525.Text = StrConv(J001525.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001525.Text) Then
+        If Not Decimal.TryParse(J001525.Text, Nothing) Then
             J001525.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -1313,7 +1313,7 @@ Partial Public Class J08022F画
         End If
 
         J001126.Text = StrConv(J001126.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001126.Text) Then
+        If Not Decimal.TryParse(J001126.Text, Nothing) Then
             J001126.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -1324,7 +1324,7 @@ Partial Public Class J08022F画
         End If
 
         J001226.Text = StrConv(J001226.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001226.Text) Then
+        If Not Decimal.TryParse(J001226.Text, Nothing) Then
             J001226.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -1335,7 +1335,7 @@ Partial Public Class J08022F画
         End If
 
         J001426.Text = StrConv(J001426.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001426.Text) Then
+        If Not Decimal.TryParse(J001426.Text, Nothing) Then
             J001426.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -1346,7 +1346,7 @@ Partial Public Class J08022F画
         End If
 
         J001526.Text = StrConv(J001526.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001526.Text) Then
+        If Not Decimal.TryParse(J001526.Text, Nothing) Then
             J001526.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -1357,7 +1357,7 @@ Partial Public Class J08022F画
         End If
 
         J001127.Text = StrConv(J001127.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001127.Text) Then
+        If Not Decimal.TryParse(J001127.Text, Nothing) Then
             J001127.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -1368,7 +1368,7 @@ Partial Public Class J08022F画
         End If
 
         J001227.Text = StrConv(J001227.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001227.Text) Then
+        If Not Decimal.TryParse(J001227.Text, Nothing) Then
             J001227.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -1379,7 +1379,7 @@ Partial Public Class J08022F画
         End If
 
         J001427.Text = StrConv(J001427.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001427.Text) Then
+        If Not Decimal.TryParse(J001427.Text, Nothing) Then
             J001427.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -1390,7 +1390,7 @@ Partial Public Class J08022F画
         End If
 
         J001527.Text = StrConv(J001527.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001527.Text) Then
+        If Not Decimal.TryParse(J001527.Text, Nothing) Then
             J001527.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -1401,7 +1401,7 @@ Partial Public Class J08022F画
         End If
 
         J001128.Text = StrConv(J001128.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001128.Text) Then
+        If Not Decimal.TryParse(J001128.Text, Nothing) Then
             J001128.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -1412,7 +1412,7 @@ Partial Public Class J08022F画
         End If
 
         J001228.Text = StrConv(J001228.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001228.Text) Then
+        If Not Decimal.TryParse(J001228.Text, Nothing) Then
             J001228.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -1423,7 +1423,7 @@ Partial Public Class J08022F画
         End If
 
         J001428.Text = StrConv(J001428.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001428.Text) Then
+        If Not Decimal.TryParse(J001428.Text, Nothing) Then
             J001428.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True
@@ -1435,7 +1435,7 @@ Partial Public Class J08022F画
 
         ' Last box in visiting order; it receives focus only when every box before it passed.
         J001528.Text = StrConv(J001528.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001528.Text) Then
+        If Not Decimal.TryParse(J001528.Text, Nothing) Then
             J001528.Text() = 0
             If Not blnSetFocus Then
                 blnSetFocus = True

@@ -29,7 +29,7 @@ Partial Public Class J08022画
         J0011.Text = StrConv(J0011.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
         ' Text that fails this test is replaced, not kept, so the user sees "0" in place of what
         ' was typed. Only text that passes goes on to Decimal.Parse.
-        If IsNumeric(J0011.Text) = False Then                 '判定
+        If Decimal.TryParse(J0011.Text, Nothing) = False Then                 '判定
             ' This writes the text "0" through an implicit conversion of the integer. Empty input
             ' lands here too. Because "0" passes the numeric test, submitting again without
             ' editing makes the function return True with zero in this field.
@@ -54,7 +54,7 @@ Partial Public Class J08022画
         End If
 
         J0012.Text = StrConv(J0012.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
-        If IsNumeric(J0012.Text) = False Then                 '判定
+        If Decimal.TryParse(J0012.Text, Nothing) = False Then                 '判定
             J0012.Text = 0                                 '空白設定
             If err = False Then
                 err = True
@@ -65,7 +65,7 @@ Partial Public Class J08022画
         End If
 
         J0015.Text = StrConv(J0015.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
-        If IsNumeric(J0015.Text) = False Then                 '判定
+        If Decimal.TryParse(J0015.Text, Nothing) = False Then                 '判定
             J0015.Text = 0                                 '空白設定
             If err = False Then
                 err = True
@@ -76,7 +76,7 @@ Partial Public Class J08022画
         End If
 
         J0016.Text = StrConv(J0016.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
-        If IsNumeric(J0016.Text) = False Then                 '判定
+        If Decimal.TryParse(J0016.Text, Nothing) = False Then                 '判定
             J0016.Text = 0                                 '空白設定
             If err = False Then
                 err = True
@@ -87,7 +87,7 @@ Partial Public Class J08022画
         End If
 
         J0017.Text = StrConv(J0017.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
-        If IsNumeric(J0017.Text) = False Then                 '判定
+        If Decimal.TryParse(J0017.Text, Nothing) = False Then                 '判定
             J0017.Text = 0                                 '空白設定
             If err = False Then
                 err = True
@@ -98,7 +98,7 @@ Partial Public Class J08022画
         End If
 
         J0031.Text = StrConv(J0031.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
-        If IsNumeric(J0031.Text) = False Then                 '判定
+        If Decimal.TryParse(J0031.Text, Nothing) = False Then                 '判定
             J0031.Text = 0                                 '空白設定
             If err = False Then
                 err = True
@@ -109,7 +109,7 @@ Partial Public Class J08022画
         End If
 
         J0032.Text = StrConv(J0032.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
-        If IsNumeric(J0032.Text) = False Then                 '判定
+        If Decimal.TryParse(J0032.Text, Nothing) = False Then                 '判定
             J0032.Text = 0                                 '空白設定
             If err = False Then
                 err = True
@@ -120,7 +120,7 @@ Partial Public Class J08022画
         End If
 
         J0035.Text = StrConv(J0035.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
-        If IsNumeric(J0035.Text) = False Then                 '判定
+        If Decimal.TryParse(J0035.Text, Nothing) = False Then                 '判定
             J0035.Text = 0                                 '空白設定
             If err = False Then
                 err = True
@@ -131,7 +131,7 @@ Partial Public Class J08022画
         End If
 
         J0036.Text = StrConv(J0036.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
-        If IsNumeric(J0036.Text) = False Then                 '判定
+        If Decimal.TryParse(J0036.Text, Nothing) = False Then                 '判定
             J0036.Text = 0                                 '空白設定
             If err = False Then
                 err = True
@@ -142,7 +142,7 @@ Partial Public Class J08022画
         End If
 
         J0037.Text = StrConv(J0037.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
-        If IsNumeric(J0037.Text) = False Then                 '判定
+        If Decimal.TryParse(J0037.Text, Nothing) = False Then                 '判定
             J0037.Text = 0                                 '空白設定
             If err = False Then
                 err = True
@@ -153,7 +153,7 @@ Partial Public Class J08022画
         End If
 
         J0051.Text = StrConv(J0051.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
-        If IsNumeric(J0051.Text) = False Then                 '判定
+        If Decimal.TryParse(J0051.Text, Nothing) = False Then                 '判定
             J0051.Text = 0                                 '空白設定
             If err = False Then
                 err = True
@@ -164,7 +164,7 @@ Partial Public Class J08022画
         End If
 
         J0052.Text = StrConv(J0052.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
-        If IsNumeric(J0052.Text) = False Then                 '判定
+        If Decimal.TryParse(J0052.Text, Nothing) = False Then                 '判定
             J0052.Text = 0                                 '空白設定
             If err = False Then
                 err = True
@@ -175,7 +175,7 @@ Partial Public Class J08022画
         End If
 
         J0055.Text = StrConv(J0055.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
-        If IsNumeric(J0055.Text) = False Then                 '判定
+        If Decimal.TryParse(J0055.Text, Nothing) = False Then                 '判定
             J0055.Text = 0                                 '空白設定
             If err = False Then
                 err = True
@@ -186,7 +186,7 @@ Partial Public Class J08022画
         End If
 
         J0056.Text = StrConv(J0056.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
-        If IsNumeric(J0056.Text) = False Then                 '判定
+        If Decimal.TryParse(J0056.Text, Nothing) = False Then                 '判定
             J0056.Text = 0                                 '空白設定
             If err = False Then
                 err = True
@@ -197,7 +197,7 @@ Partial Public Class J08022画
         End If
 
         J0057.Text = StrConv(J0057.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
-        If IsNumeric(J0057.Text) = False Then                 '判定
+        If Decimal.TryParse(J0057.Text, Nothing) = False Then                 '判定
             J0057.Text = 0                                 '空白設定
             If err = False Then
                 err = True
@@ -208,7 +208,7 @@ Partial Public Class J08022画
         End If
 
         J0071.Text = StrConv(J0071.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
-        If IsNumeric(J0071.Text) = False Then                 '判定
+        If Decimal.TryParse(J0071.Text, Nothing) = False Then                 '判定
             J0071.Text = 0                                 '空白設定
             If err = False Then
                 err = True
@@ -219,7 +219,7 @@ Partial Public Class J08022画
         End If
 
         J0072.Text = StrConv(J0072.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
-        If IsNumeric(J0072.Text) = False Then                 '判定
+        If Decimal.TryParse(J0072.Text, Nothing) = False Then                 '判定
             J0072.Text = 0                                 '空白設定
             If err = False Then
                 err = True
@@ -230,7 +230,7 @@ Partial Public Class J08022画
         End If
 
         J0075.Text = StrConv(J0075.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
-        If IsNumeric(J0075.Text) = False Then                 '判定
+        If Decimal.TryParse(J0075.Text, Nothing) = False Then                 '判定
             J0075.Text = 0                                 '空白設定
             If err = False Then
                 err = True
@@ -241,7 +241,7 @@ Partial Public Class J08022画
         End If
 
         J0076.Text = StrConv(J0076.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
-        If IsNumeric(J0076.Text) = False Then                 '判定
+        If Decimal.TryParse(J0076.Text, Nothing) = False Then                 '判定
             J0076.Text = 0                                 '空白設定
             If err = False Then
                 err = True
@@ -252,7 +252,7 @@ Partial Public Class J08022画
         End If
 
         J0091.Text = StrConv(J0091.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
-        If IsNumeric(J0091.Text) = False Then                 '判定
+        If Decimal.TryParse(J0091.Text, Nothing) = False Then                 '判定
             J0091.Text = 0                                 '空白設定
             If err = False Then
                 err = True
@@ -263,7 +263,7 @@ Partial Public Class J08022画
         End If
 
         J0092.Text = StrConv(J0092.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
-        If IsNumeric(J0092.Text) = False Then                 '判定
+        If Decimal.TryParse(J0092.Text, Nothing) = False Then                 '判定
             J0092.Text = 0                                 '空白設定
             If err = False Then
                 err = True
@@ -274,7 +274,7 @@ Partial Public Class J08022画
         End If
 
         J0095.Text = StrConv(J0095.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
-        If IsNumeric(J0095.Text) = False Then                 '判定
+        If Decimal.TryParse(J0095.Text, Nothing) = False Then                 '判定
             J0095.Text = 0                                 '空白設定
             If err = False Then
                 err = True
@@ -285,7 +285,7 @@ Partial Public Class J08022画
         End If
 
         J0096.Text = StrConv(J0096.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
-        If IsNumeric(J0096.Text) = False Then                 '判定
+        If Decimal.TryParse(J0096.Text, Nothing) = False Then                 '判定
             J0096.Text = 0                                 '空白設定
             If err = False Then
                 err = True
@@ -296,7 +296,7 @@ Partial Public Class J08022画
         End If
 
         J0111.Text = StrConv(J0111.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
-        If IsNumeric(J0111.Text) = False Then                 '判定
+        If Decimal.TryParse(J0111.Text, Nothing) = False Then                 '判定
             J0111.Text = 0                                 '空白設定
             If err = False Then
                 err = True
@@ -307,7 +307,7 @@ Partial Public Class J08022画
         End If
 
         J0112.Text = StrConv(J0112.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
-        If IsNumeric(J0112.Text) = False Then                 '判定
+        If Decimal.TryParse(J0112.Text, Nothing) = False Then                 '判定
             J0112.Text = 0                                 '空白設定
             If err = False Then
                 err = True
@@ -318,7 +318,7 @@ Partial Public Class J08022画
         End If
 
         J0115.Text = StrConv(J0115.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
-        If IsNumeric(J0115.Text) = False Then                 '判定
+        If Decimal.TryParse(J0115.Text, Nothing) = False Then                 '判定
             J0115.Text = 0                                 '空白設定
             If err = False Then
                 err = True
@@ -329,7 +329,7 @@ Partial Public Class J08022画
         End If
 
         J0116.Text = StrConv(J0116.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
-        If IsNumeric(J0116.Text) = False Then                 '判定
+        If Decimal.TryParse(J0116.Text, Nothing) = False Then                 '判定
             J0116.Text = 0                                 '空白設定
             If err = False Then
                 err = True
@@ -340,7 +340,7 @@ Partial Public Class J08022画
         End If
 
         J0131.Text = StrConv(J0131.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
-        If IsNumeric(J0131.Text) = False Then                 '判定
+        If Decimal.TryParse(J0131.Text, Nothing) = False Then                 '判定
             J0131.Text = 0                                 '空白設定
             If err = False Then
                 err = True
@@ -351,7 +351,7 @@ Partial Public Class J08022画
         End If
 
         J0132.Text = StrConv(J0132.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
-        If IsNumeric(J0132.Text) = False Then                 '判定
+        If Decimal.TryParse(J0132.Text, Nothing) = False Then                 '判定
             J0132.Text = 0                                 '空白設定
             If err = False Then
                 err = True
@@ -362,7 +362,7 @@ Partial Public Class J08022画
         End If
 
         J0135.Text = StrConv(J0135.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
-        If IsNumeric(J0135.Text) = False Then                 '判定
+        If Decimal.TryParse(J0135.Text, Nothing) = False Then                 '判定
             J0135.Text = 0                                 '空白設定
             If err = False Then
                 err = True
@@ -373,7 +373,7 @@ Partial Public Class J08022画
         End If
 
         J0136.Text = StrConv(J0136.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
-        If IsNumeric(J0136.Text) = False Then                 '判定
+        If Decimal.TryParse(J0136.Text, Nothing) = False Then                 '判定
             J0136.Text = 0                                 '空白設定
             If err = False Then
                 err = True
@@ -384,7 +384,7 @@ Partial Public Class J08022画
         End If
 
         J0137.Text = StrConv(J0137.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
-        If IsNumeric(J0137.Text) = False Then                 '判定
+        If Decimal.TryParse(J0137.Text, Nothing) = False Then                 '判定
             J0137.Text = 0                                 '空白設定
             If err = False Then
                 err = True
@@ -395,7 +395,7 @@ Partial Public Class J08022画
         End If
 
         J0141.Text = StrConv(J0141.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
-        If IsNumeric(J0141.Text) = False Then                 '判定
+        If Decimal.TryParse(J0141.Text, Nothing) = False Then                 '判定
             J0141.Text = 0                                 '空白設定
             If err = False Then
                 err = True
@@ -406,7 +406,7 @@ Partial Public Class J08022画
         End If
 
         J0142.Text = StrConv(J0142.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
-        If IsNumeric(J0142.Text) = False Then                 '判定
+        If Decimal.TryParse(J0142.Text, Nothing) = False Then                 '判定
             J0142.Text = 0                                 '空白設定
             If err = False Then
                 err = True
@@ -417,7 +417,7 @@ Partial Public Class J08022画
         End If
 
         J0145.Text = StrConv(J0145.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
-        If IsNumeric(J0145.Text) = False Then                 '判定
+        If Decimal.TryParse(J0145.Text, Nothing) = False Then                 '判定
             J0145.Text = 0                                 '空白設定
             If err = False Then
                 err = True
@@ -428,7 +428,7 @@ Partial Public Class J08022画
         End If
 
         J0146.Text = StrConv(J0146.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
-        If IsNumeric(J0146.Text) = False Then                 '判定
+        If Decimal.TryParse(J0146.Text, Nothing) = False Then                 '判定
             J0146.Text = 0                                 '空白設定
             If err = False Then
                 err = True
@@ -439,7 +439,7 @@ Partial Public Class J08022画
         End If
 
         J0147.Text = StrConv(J0147.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
-        If IsNumeric(J0147.Text) = False Then                 '判定
+        If Decimal.TryParse(J0147.Text, Nothing) = False Then                 '判定
             J0147.Text = 0                                 '空白設定
             If err = False Then
                 err = True
@@ -450,7 +450,7 @@ Partial Public Class J08022画
         End If
 
         J0161.Text = StrConv(J0161.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
-        If IsNumeric(J0161.Text) = False Then                 '判定
+        If Decimal.TryParse(J0161.Text, Nothing) = False Then                 '判定
             J0161.Text = 0                                 '空白設定
             If err = False Then
                 err = True
@@ -461,7 +461,7 @@ Partial Public Class J08022画
         End If
 
         J0162.Text = StrConv(J0162.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
-        If IsNumeric(J0162.Text) = False Then                 '判定
+        If Decimal.TryParse(J0162.Text, Nothing) = False Then                 '判定
             J0162.Text = 0                                 '空白設定
             If err = False Then
                 err = True
@@ -472,7 +472,7 @@ Partial Public Class J08022画
         End If
 
         J0165.Text = StrConv(J0165.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
-        If IsNumeric(J0165.Text) = False Then                 '判定
+        If Decimal.TryParse(J0165.Text, Nothing) = False Then                 '判定
             J0165.Text = 0                                 '空白設定
             If err = False Then
                 err = True
@@ -483,7 +483,7 @@ Partial Public Class J08022画
         End If
 
         J0166.Text = StrConv(J0166.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
-        If IsNumeric(J0166.Text) = False Then                 '判定
+        If Decimal.TryParse(J0166.Text, Nothing) = False Then                 '判定
             J0166.Text = 0                                 '空白設定
             If err = False Then
                 err = True
@@ -494,7 +494,7 @@ Partial Public Class J08022画
         End If
 
         J0167.Text = StrConv(J0167.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
-        If IsNumeric(J0167.Text) = False Then                 '判定
+        If Decimal.TryParse(J0167.Text, Nothing) = False Then                 '判定
             J0167.Text = 0                                 '空白設定
             If err = False Then
                 err = True
@@ -505,7 +505,7 @@ Partial Public Class J08022画
         End If
 
         J0171.Text = StrConv(J0171.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
-        If IsNumeric(J0171.Text) = False Then                 '判定
+        If Decimal.TryParse(J0171.Text, Nothing) = False Then                 '判定
             J0171.Text = 0                                 '空白設定
             If err = False Then
                 err = True
@@ -516,7 +516,7 @@ Partial Public Class J08022画
         End If
 
         J0172.Text = StrConv(J0172.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
-        If IsNumeric(J0172.Text) = False Then                 '判定
+        If Decimal.TryParse(J0172.Text, Nothing) = False Then                 '判定
             J0172.Text = 0                                 '空白設定
             If err = False Then
                 err = True
@@ -527,7 +527,7 @@ Partial Public Class J08022画
         End If
 
         J0175.Text = StrConv(J0175.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
-        If IsNumeric(J0175.Text) = False Then                 '判定
+        If Decimal.TryParse(J0175.Text, Nothing) = False Then                 '判定
             J0175.Text = 0                                 '空白設定
             If err = False Then
                 err = True
@@ -538,7 +538,7 @@ Partial Public Class J08022画
         End If
 
         J0176.Text = StrConv(J0176.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
-        If IsNumeric(J0176.Text) = False Then                 '判定
+        If Decimal.TryParse(J0176.Text, Nothing) = False Then                 '判定
             J0176.Text = 0                                 '空白設定
             If err = False Then
                 err = True
@@ -549,7 +549,7 @@ Partial Public Class J08022画
         End If
 
         J0177.Text = StrConv(J0177.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
-        If IsNumeric(J0177.Text) = False Then                 '判定
+        If Decimal.TryParse(J0177.Text, Nothing) = False Then                 '判定
             J0177.Text = 0                                 '空白設定
             If err = False Then
                 err = True

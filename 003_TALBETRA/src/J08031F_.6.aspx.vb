@@ -24,11 +24,11 @@ Partial Public Class J08031F画
         J001101.Text = StrConv(J001101.Text, VbStrConv.Narrow, 0)
         ' The check is not limited to whole numbers. "12.7" passes here and is only rounded by the
         ' formatting in the Else branch.
-        If Not IsNumeric(J001101.Text) Then
+        If Not Decimal.TryParse(J001101.Text, Nothing) Then
             ' The Integer 0 is assigned to a String property, which depends on Option Strict Off
             ' to turn it into "0". What the user typed is overwritten, so after the message the
             ' box shows 0 rather than the bad entry. A second submit without edits then passes,
-            ' because "0" is numeric. An empty box also fails IsNumeric, so a blank amount is
+            ' because "0" is numeric. An empty box also fails Decimal.TryParse, so a blank amount is
             ' flagged and set to 0 rather than passing.
             J001101.Text = 0
             ' Only the first failing box in the fixed check order is recorded. Later failures are
@@ -54,7 +54,7 @@ Partial Public Class J08031F画
         ' bad. A bad J001201 wins over a bad J001102, even though J001102 is in the same column as
         ' J001101.
         J001201.Text = StrConv(J001201.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001201.Text) Then
+        If Not Decimal.TryParse(J001201.Text, Nothing) Then
             J001201.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -64,7 +64,7 @@ Partial Public Class J08031F画
             J001201.Text = String.Format("{0:###,###,###,##0}", CDec(J001201.Text))
         End If
         J001401.Text = StrConv(J001401.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001401.Text) Then
+        If Not Decimal.TryParse(J001401.Text, Nothing) Then
             J001401.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -74,7 +74,7 @@ Partial Public Class J08031F画
             J001401.Text = String.Format("{0:###,###,###,##0}", CDec(J001401.Text))
         End If
         J001501.Text = StrConv(J001501.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001501.Text) Then
+        If Not Decimal.TryParse(J001501.Text, Nothing) Then
             J001501.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -84,7 +84,7 @@ Partial Public Class J08031F画
             J001501.Text = String.Format("{0:###,###,###,##0}", CDec(J001501.Text))
         End If
         J001601.Text = StrConv(J001601.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001601.Text) Then
+        If Not Decimal.TryParse(J001601.Text, Nothing) Then
             J001601.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -94,7 +94,7 @@ Partial Public Class J08031F画
             J001601.Text = String.Format("{0:###,###,###,##0}", CDec(J001601.Text))
         End If
         J001102.Text = StrConv(J001102.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001102.Text) Then
+        If Not Decimal.TryParse(J001102.Text, Nothing) Then
             J001102.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -104,7 +104,7 @@ Partial Public Class J08031F画
             J001102.Text = String.Format("{0:###,###,###,##0}", CDec(J001102.Text))
         End If
         J001202.Text = StrConv(J001202.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001202.Text) Then
+        If Not Decimal.TryParse(J001202.Text, Nothing) Then
             J001202.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -114,7 +114,7 @@ Partial Public Class J08031F画
             J001202.Text = String.Format("{0:###,###,###,##0}", CDec(J001202.Text))
         End If
         J001402.Text = StrConv(J001402.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001402.Text) Then
+        If Not Decimal.TryParse(J001402.Text, Nothing) Then
             J001402.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -124,7 +124,7 @@ Partial Public Class J08031F画
             J001402.Text = String.Format("{0:###,###,###,##0}", CDec(J001402.Text))
         End If
         J001502.Text = StrConv(J001502.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001502.Text) Then
+        If Not Decimal.TryParse(J001502.Text, Nothing) Then
             J001502.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -134,7 +134,7 @@ Partial Public Class J08031F画
             J001502.Text = String.Format("{0:###,###,###,##0}", CDec(J001502.Text))
         End If
         J001602.Text = StrConv(J001602.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001602.Text) Then
+        If Not Decimal.TryParse(J001602.Text, Nothing) Then
             J001602.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -144,7 +144,7 @@ Partial Public Class J08031F画
             J001602.Text = String.Format("{0:###,###,###,##0}", CDec(J001602.Text))
         End If
         J001103.Text = StrConv(J001103.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001103.Text) Then
+        If Not Decimal.TryParse(J001103.Text, Nothing) Then
             J001103.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -154,7 +154,7 @@ Partial Public Class J08031F画
             J001103.Text = String.Format("{0:###,###,###,##0}", CDec(J001103.Text))
         End If
         J001203.Text = StrConv(J001203.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001203.Text) Then
+        If Not Decimal.TryParse(J001203.Text, Nothing) Then
             J001203.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -164,7 +164,7 @@ Partial Public Class J08031F画
             J001203.Text = String.Format("{0:###,###,###,##0}", CDec(J001203.Text))
         End If
         J001403.Text = StrConv(J001403.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001403.Text) Then
+        If Not Decimal.TryParse(J001403.Text, Nothing) Then
             J001403.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -174,7 +174,7 @@ Partial Public Class J08031F画
             J001403.Text = String.Format("{0:###,###,###,##0}", CDec(J001403.Text))
         End If
         J001503.Text = StrConv(J001503.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001503.Text) Then
+        If Not Decimal.TryParse(J001503.Text, Nothing) Then
             J001503.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -184,7 +184,7 @@ Partial Public Class J08031F画
             J001503.Text = String.Format("{0:###,###,###,##0}", CDec(J001503.Text))
         End If
         J001603.Text = StrConv(J001603.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001603.Text) Then
+        If Not Decimal.TryParse(J001603.Text, Nothing) Then
             J001603.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -194,7 +194,7 @@ Partial Public Class J08031F画
             J001603.Text = String.Format("{0:###,###,###,##0}", CDec(J001603.Text))
         End If
         J001104.Text = StrConv(J001104.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001104.Text) Then
+        If Not Decimal.TryParse(J001104.Text, Nothing) Then
             J001104.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -204,7 +204,7 @@ Partial Public Class J08031F画
             J001104.Text = String.Format("{0:###,###,###,##0}", CDec(J001104.Text))
         End If
         J001204.Text = StrConv(J001204.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001204.Text) Then
+        If Not Decimal.TryParse(J001204.Text, Nothing) Then
             J001204.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -214,7 +214,7 @@ Partial Public Class J08031F画
             J001204.Text = String.Format("{0:###,###,###,##0}", CDec(J001204.Text))
         End If
         J001404.Text = StrConv(J001404.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001404.Text) Then
+        If Not Decimal.TryParse(J001404.Text, Nothing) Then
             J001404.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -224,7 +224,7 @@ Partial Public Class J08031F画
             J001404.Text = String.Format("{0:###,###,###,##0}", CDec(J001404.Text))
         End If
         J001504.Text = StrConv(J001504.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001504.Text) Then
+        If Not Decimal.TryParse(J001504.Text, Nothing) Then
             J001504.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -234,7 +234,7 @@ Partial Public Class J08031F画
             J001504.Text = String.Format("{0:###,###,###,##0}", CDec(J001504.Text))
         End If
         J001604.Text = StrConv(J001604.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001604.Text) Then
+        If Not Decimal.TryParse(J001604.Text, Nothing) Then
             J001604.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -244,7 +244,7 @@ Partial Public Class J08031F画
             J001604.Text = String.Format("{0:###,###,###,##0}", CDec(J001604.Text))
         End If
         J001105.Text = StrConv(J001105.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001105.Text) Then
+        If Not Decimal.TryParse(J001105.Text, Nothing) Then
             J001105.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -254,7 +254,7 @@ Partial Public Class J08031F画
             J001105.Text = String.Format("{0:###,###,###,##0}", CDec(J001105.Text))
         End If
         J001205.Text = StrConv(J001205.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001205.Text) Then
+        If Not Decimal.TryParse(J001205.Text, Nothing) Then
             J001205.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -264,7 +264,7 @@ Partial Public Class J08031F画
             J001205.Text = String.Format("{0:###,###,###,##0}", CDec(J001205.Text))
         End If
         J001405.Text = StrConv(J001405.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001405.Text) Then
+        If Not Decimal.TryParse(J001405.Text, Nothing) Then
             J001405.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -274,7 +274,7 @@ Partial Public Class J08031F画
             J001405.Text = String.Format("{0:###,###,###,##0}", CDec(J001405.Text))
         End If
         J001505.Text = StrConv(J001505.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001505.Text) Then
+        If Not Decimal.TryParse(J001505.Text, Nothing) Then
             J001505.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -284,7 +284,7 @@ Partial Public Class J08031F画
             J001505.Text = String.Format("{0:###,###,###,##0}", CDec(J001505.Text))
         End If
         J001605.Text = StrConv(J001605.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001605.Text) Then
+        If Not Decimal.TryParse(J001605.Text, Nothing) Then
             J001605.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -294,7 +294,7 @@ Partial Public Class J08031F画
             J001605.Text = String.Format("{0:###,###,###,##0}", CDec(J001605.Text))
         End If
         J001106.Text = StrConv(J001106.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001106.Text) Then
+        If Not Decimal.TryParse(J001106.Text, Nothing) Then
             J001106.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -304,7 +304,7 @@ Partial Public Class J08031F画
             J001106.Text = String.Format("{0:###,###,###,##0}", CDec(J001106.Text))
         End If
         J001206.Text = StrConv(J001206.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001206.Text) Then
+        If Not Decimal.TryParse(J001206.Text, Nothing) Then
             J001206.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -314,7 +314,7 @@ Partial Public Class J08031F画
             J001206.Text = String.Format("{0:###,###,###,##0}", CDec(J001206.Text))
         End If
         J001406.Text = StrConv(J001406.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001406.Text) Then
+        If Not Decimal.TryParse(J001406.Text, Nothing) Then
             J001406.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -324,7 +324,7 @@ Partial Public Class J08031F画
             J001406.Text = String.Format("{0:###,###,###,##0}", CDec(J001406.Text))
         End If
         J001506.Text = StrConv(J001506.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001506.Text) Then
+        If Not Decimal.TryParse(J001506.Text, Nothing) Then
             J001506.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -334,7 +334,7 @@ Partial Public Class J08031F画
             J001506.Text = String.Format("{0:###,###,###,##0}", CDec(J001506.Text))
         End If
         J001606.Text = StrConv(J001606.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001606.Text) Then
+        If Not Decimal.TryParse(J001606.Text, Nothing) Then
             J001606.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -344,7 +344,7 @@ Partial Public Class J08031F画
             J001606.Text = String.Format("{0:###,###,###,##0}", CDec(J001606.Text))
         End If
         J001107.Text = StrConv(J001107.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001107.Text) Then
+        If Not Decimal.TryParse(J001107.Text, Nothing) Then
             J001107.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -354,7 +354,7 @@ Partial Public Class J08031F画
             J001107.Text = String.Format("{0:###,###,###,##0}", CDec(J001107.Text))
         End If
         J001207.Text = StrConv(J001207.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001207.Text) Then
+        If Not Decimal.TryParse(J001207.Text, Nothing) Then
             J001207.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -364,7 +364,7 @@ Partial Public Class J08031F画
             J001207.Text = String.Format("{0:###,###,###,##0}", CDec(J001207.Text))
         End If
         J001407.Text = StrConv(J001407.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001407.Text) Then
+        If Not Decimal.TryParse(J001407.Text, Nothing) Then
             J001407.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -374,7 +374,7 @@ Partial Public Class J08031F画
             J001407.Text = String.Format("{0:###,###,###,##0}", CDec(J001407.Text))
         End If
         J001507.Text = StrConv(J001507.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001507.Text) Then
+        If Not Decimal.TryParse(J001507.Text, Nothing) Then
             J001507.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -384,7 +384,7 @@ Partial Public Class J08031F画
             J001507.Text = String.Format("{0:###,###,###,##0}", CDec(J001507.Text))
         End If
         J001607.Text = StrConv(J001607.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001607.Text) Then
+        If Not Decimal.TryParse(J001607.Text, Nothing) Then
             J001607.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -394,7 +394,7 @@ Partial Public Class J08031F画
             J001607.Text = String.Format("{0:###,###,###,##0}", CDec(J001607.Text))
         End If
         J001108.Text = StrConv(J001108.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001108.Text) Then
+        If Not Decimal.TryParse(J001108.Text, Nothing) Then
             J001108.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -404,7 +404,7 @@ Partial Public Class J08031F画
             J001108.Text = String.Format("{0:###,###,###,##0}", CDec(J001108.Text))
         End If
         J001208.Text = StrConv(J001208.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001208.Text) Then
+        If Not Decimal.TryParse(J001208.Text, Nothing) Then
             J001208.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -414,7 +414,7 @@ Partial Public Class J08031F画
             J001208.Text = String.Format("{0:###,###,###,##0}", CDec(J001208.Text))
         End If
         J001408.Text = StrConv(J001408.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001408.Text) Then
+        If Not Decimal.TryParse(J001408.Text, Nothing) Then
             J001408.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -424,7 +424,7 @@ Partial Public Class J08031F画
             J001408.Text = String.Format("{0:###,###,###,##0}", CDec(J001408.Text))
         End If
         J001508.Text = StrConv(J001508.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001508.Text) Then
+        If Not Decimal.TryParse(J001508.Text, Nothing) Then
             J001508.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -434,7 +434,7 @@ Partial Public Class J08031F画
             J001508.Text = String.Format("{0:###,###,###,##0}", CDec(J001508.Text))
         End If
         J001608.Text = StrConv(J001608.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001608.Text) Then
+        If Not Decimal.TryParse(J001608.Text, Nothing) Then
             J001608.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -444,7 +444,7 @@ Partial Public Class J08031F画
             J001608.Text = String.Format("{0:###,###,###,##0}", CDec(J001608.Text))
         End If
         J001109.Text = StrConv(J001109.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001109.Text) Then
+        If Not Decimal.TryParse(J001109.Text, Nothing) Then
             J001109.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -454,7 +454,7 @@ Partial Public Class J08031F画
             J001109.Text = String.Format("{0:###,###,###,##0}", CDec(J001109.Text))
         End If
         J001209.Text = StrConv(J001209.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001209.Text) Then
+        If Not Decimal.TryParse(J001209.Text, Nothing) Then
             J001209.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -464,7 +464,7 @@ Partial Public Class J08031F画
             J001209.Text = String.Format("{0:###,###,###,##0}", CDec(J001209.Text))
         End If
         J001409.Text = StrConv(J001409.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001409.Text) Then
+        If Not Decimal.TryParse(J001409.Text, Nothing) Then
             J001409.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -474,7 +474,7 @@ Partial Public Class J08031F画
             J001409.Text = String.Format("{0:###,###,###,##0}", CDec(J001409.Text))
         End If
         J001509.Text = StrConv(J001509.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001509.Text) Then
+        If Not Decimal.TryParse(J001509.Text, Nothing) Then
             J001509.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -484,7 +484,7 @@ Partial Public Class J08031F画
             J001509.Text = String.Format("{0:###,###,###,##0}", CDec(J001509.Text))
         End If
         J001609.Text = StrConv(J001609.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001609.Text) Then
+        If Not Decimal.TryParse(J001609.Text, Nothing) Then
             J001609.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -494,7 +494,7 @@ Partial Public Class J08031F画
             J001609.Text = String.Format("{0:###,###,###,##0}", CDec(J001609.Text))
         End If
         J001110.Text = StrConv(J001110.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001110.Text) Then
+        If Not Decimal.TryParse(J001110.Text, Nothing) Then
             J001110.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -504,7 +504,7 @@ Partial Public Class J08031F画
             J001110.Text = String.Format("{0:###,###,###,##0}", CDec(J001110.Text))
         End If
         J001210.Text = StrConv(J001210.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001210.Text) Then
+        If Not Decimal.TryParse(J001210.Text, Nothing) Then
             J001210.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -514,7 +514,7 @@ Partial Public Class J08031F画
             J001210.Text = String.Format("{0:###,###,###,##0}", CDec(J001210.Text))
         End If
         J001410.Text = StrConv(J001410.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001410.Text) Then
+        If Not Decimal.TryParse(J001410.Text, Nothing) Then
             J001410.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -524,7 +524,7 @@ Partial Public Class J08031F画
             J001410.Text = String.Format("{0:###,###,###,##0}", CDec(J001410.Text))
         End If
         J001510.Text = StrConv(J001510.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001510.Text) Then
+        If Not Decimal.TryParse(J001510.Text, Nothing) Then
             J001510.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -534,7 +534,7 @@ Partial Public Class J08031F画
             J001510.Text = String.Format("{0:###,###,###,##0}", CDec(J001510.Text))
         End If
         J001610.Text = StrConv(J001610.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001610.Text) Then
+        If Not Decimal.TryParse(J001610.Text, Nothing) Then
             J001610.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -544,7 +544,7 @@ Partial Public Class J08031F画
             J001610.Text = String.Format("{0:###,###,###,##0}", CDec(J001610.Text))
         End If
         J001111.Text = StrConv(J001111.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001111.Text) Then
+        If Not Decimal.TryParse(J001111.Text, Nothing) Then
             J001111.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -554,7 +554,7 @@ Partial Public Class J08031F画
             J001111.Text = String.Format("{0:###,###,###,##0}", CDec(J001111.Text))
         End If
         J001211.Text = StrConv(J001211.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001211.Text) Then
+        If Not Decimal.TryParse(J001211.Text, Nothing) Then
             J001211.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -564,7 +564,7 @@ Partial Public Class J08031F画
             J001211.Text = String.Format("{0:###,###,###,##0}", CDec(J001211.Text))
         End If
         J001411.Text = StrConv(J001411.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001411.Text) Then
+        If Not Decimal.TryParse(J001411.Text, Nothing) Then
             J001411.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -574,7 +574,7 @@ Partial Public Class J08031F画
             J001411.Text = String.Format("{0:###,###,###,##0}", CDec(J001411.Text))
         End If
         J001511.Text = StrConv(J001511.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001511.Text) Then
+        If Not Decimal.TryParse(J001511.Text, Nothing) Then
             J001511.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -584,7 +584,7 @@ Partial Public Class J08031F画
             J001511.Text = String.Format("{0:###,###,###,##0}", CDec(J001511.Text))
         End If
         J001611.Text = StrConv(J001611.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001611.Text) Then
+        If Not Decimal.TryParse(J001611.Text, Nothing) Then
             J001611.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -594,7 +594,7 @@ Partial Public Class J08031F画
             J001611.Text = String.Format("{0:###,###,###,##0}", CDec(J001611.Text))
         End If
         J001112.Text = StrConv(J001112.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001112.Text) Then
+        If Not Decimal.TryParse(J001112.Text, Nothing) Then
             J001112.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -604,7 +604,7 @@ Partial Public Class J08031F画
             J001112.Text = String.Format("{0:###,###,###,##0}", CDec(J001112.Text))
         End If
         J001212.Text = StrConv(J001212.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001212.Text) Then
+        If Not Decimal.TryParse(J001212.Text, Nothing) Then
             J001212.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -614,7 +614,7 @@ Partial Public Class J08031F画
             J001212.Text = String.Format("{0:###,###,###,##0}", CDec(J001212.Text))
         End If
         J001412.Text = StrConv(J001412.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001412.Text) Then
+        If Not Decimal.TryParse(J001412.Text, Nothing) Then
             J001412.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -624,7 +624,7 @@ Partial Public Class J08031F画
             J001412.Text = String.Format("{0:###,###,###,##0}", CDec(J001412.Text))
         End If
         J001512.Text = StrConv(J001512.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001512.Text) Then
+        If Not Decimal.TryParse(J001512.Text, Nothing) Then
             J001512.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -634,7 +634,7 @@ Partial Public Class J08031F画
             J001512.Text = String.Format("{0:###,###,###,##0}", CDec(J001512.Text))
         End If
         J001612.Text = StrConv(J001612.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001612.Text) Then
+        If Not Decimal.TryParse(J001612.Text, Nothing) Then
             J001612.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -644,7 +644,7 @@ Partial Public Class J08031F画
             J001612.Text = String.Format("{0:###,###,###,##0}", CDec(J001612.Text))
         End If
         J001113.Text = StrConv(J001113.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001113.Text) Then
+        If Not Decimal.TryParse(J001113.Text, Nothing) Then
             J001113.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -654,7 +654,7 @@ Partial Public Class J08031F画
             J001113.Text = String.Format("{0:###,###,###,##0}", CDec(J001113.Text))
         End If
         J001213.Text = StrConv(J001213.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001213.Text) Then
+        If Not Decimal.TryParse(J001213.Text, Nothing) Then
             J001213.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -664,7 +664,7 @@ Partial Public Class J08031F画
             J001213.Text = String.Format("{0:###,###,###,##0}", CDec(J001213.Text))
         End If
         J001413.Text = StrConv(J001413.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001413.Text) Then
+        If Not Decimal.TryParse(J001413.Text, Nothing) Then
             J001413.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -674,7 +674,7 @@ Partial Public Class J08031F画
             J001413.Text = String.Format("{0:###,###,###,##0}", CDec(J001413.Text))
         End If
         J001513.Text = StrConv(J001513.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001513.Text) Then
+        If Not Decimal.TryParse(J001513.Text, Nothing) Then
             J001513.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -684,7 +684,7 @@ Partial Public Class J08031F画
             J001513.Text = String.Format("{0:###,###,###,##0}", CDec(J001513.Text))
         End If
         J001613.Text = StrConv(J001613.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001613.Text) Then
+        If Not Decimal.TryParse(J001613.Text, Nothing) Then
             J001613.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -694,7 +694,7 @@ Partial Public Class J08031F画
             J001613.Text = String.Format("{0:###,###,###,##0}", CDec(J001613.Text))
         End If
         J001114.Text = StrConv(J001114.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001114.Text) Then
+        If Not Decimal.TryParse(J001114.Text, Nothing) Then
             J001114.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -704,7 +704,7 @@ Partial Public Class J08031F画
             J001114.Text = String.Format("{0:###,###,###,##0}", CDec(J001114.Text))
         End If
         J001214.Text = StrConv(J001214.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001214.Text) Then
+        If Not Decimal.TryParse(J001214.Text, Nothing) Then
             J001214.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -714,7 +714,7 @@ Partial Public Class J08031F画
             J001214.Text = String.Format("{0:###,###,###,##0}", CDec(J001214.Text))
         End If
         J001414.Text = StrConv(J001414.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001414.Text) Then
+        If Not Decimal.TryParse(J001414.Text, Nothing) Then
             J001414.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -724,7 +724,7 @@ Partial Public Class J08031F画
             J001414.Text = String.Format("{0:###,###,###,##0}", CDec(J001414.Text))
         End If
         J001514.Text = StrConv(J001514.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001514.Text) Then
+        If Not Decimal.TryParse(J001514.Text, Nothing) Then
             J001514.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -734,7 +734,7 @@ Partial Public Class J08031F画
             J001514.Text = String.Format("{0:###,###,###,##0}", CDec(J001514.Text))
         End If
         J001614.Text = StrConv(J001614.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001614.Text) Then
+        If Not Decimal.TryParse(J001614.Text, Nothing) Then
             J001614.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -748,7 +748,7 @@ Partial Public Class J08031F画
         ' or checked until a block like these is added for it. Its place in this sequence sets its
         ' focus priority.
         J001115.Text = StrConv(J001115.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001115.Text) Then
+        If Not Decimal.TryParse(J001115.Text, Nothing) Then
             J001115.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -758,7 +758,7 @@ Partial Public Class J08031F画
             J001115.Text = String.Format("{0:###,###,###,##0}", CDec(J001115.Text))
         End If
         J001215.Text = StrConv(J001215.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001215.Text) Then
+        If Not Decimal.TryParse(J001215.Text, Nothing) Then
             J001215.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -768,7 +768,7 @@ Partial Public Class J08031F画
             J001215.Text = String.Format("{0:###,###,###,##0}", CDec(J001215.Text))
         End If
         J001415.Text = StrConv(J001415.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001415.Text) Then
+        If Not Decimal.TryParse(J001415.Text, Nothing) Then
             J001415.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -778,7 +778,7 @@ Partial Public Class J08031F画
             J001415.Text = String.Format("{0:###,###,###,##0}", CDec(J001415.Text))
         End If
         J001515.Text = StrConv(J001515.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001515.Text) Then
+        If Not Decimal.TryParse(J001515.Text, Nothing) Then
             J001515.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -788,7 +788,7 @@ Partial Public Class J08031F画
             J001515.Text = String.Format("{0:###,###,###,##0}", CDec(J001515.Text))
         End If
         J001116.Text = StrConv(J001116.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001116.Text) Then
+        If Not Decimal.TryParse(J001116.Text, Nothing) Then
             J001116.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -798,7 +798,7 @@ Partial Public Class J08031F画
             J001116.Text = String.Format("{0:###,###,###,##0}", CDec(J001116.Text))
         End If
         J001216.Text = StrConv(J001216.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001216.Text) Then
+        If Not Decimal.TryParse(J001216.Text, Nothing) Then
             J001216.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -808,7 +808,7 @@ Partial Public Class J08031F画
             J001216.Text = String.Format("{0:###,###,###,##0}", CDec(J001216.Text))
         End If
         J001416.Text = StrConv(J001416.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001416.Text) Then
+        If Not Decimal.TryParse(J001416.Text, Nothing) Then
             J001416.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -818,7 +818,7 @@ Partial Public Class J08031F画
             J001416.Text = String.Format("{0:###,###,###,##0}", CDec(J001416.Text))
         End If
         J001516.Text = StrConv(J001516.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001516.Text) Then
+        If Not Decimal.TryParse(J001516.Text, Nothing) Then
             J001516.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -828,7 +828,7 @@ Partial Public Class J08031F画
             J001516.Text = String.Format("{0:###,###,###,##0}", CDec(J001516.Text))
         End If
         J001117.Text = StrConv(J001117.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001117.Text) Then
+        If Not Decimal.TryParse(J001117.Text, Nothing) Then
             J001117.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -838,7 +838,7 @@ Partial Public Class J08031F画
             J001117.Text = String.Format("{0:###,###,###,##0}", CDec(J001117.Text))
         End If
         J001217.Text = StrConv(J001217.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001217.Text) Then
+        If Not Decimal.TryParse(J001217.Text, Nothing) Then
             J001217.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -848,7 +848,7 @@ Partial Public Class J08031F画
             J001217.Text = String.Format("{0:###,###,###,##0}", CDec(J001217.Text))
         End If
         J001417.Text = StrConv(J001417.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001417.Text) Then
+        If Not Decimal.TryParse(J001417.Text, Nothing) Then
             J001417.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -858,7 +858,7 @@ Partial Public Class J08031F画
             J001417.Text = String.Format("{0:###,###,###,##0}", CDec(J001417.Text))
         End If
         J001517.Text = StrConv(J001517.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001517.Text) Then
+        If Not Decimal.TryParse(J001517.Text, Nothing) Then
             J001517.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -868,7 +868,7 @@ Partial Public Class J08031F画
             J001517.Text = String.Format("{0:###,###,###,##0}", CDec(J001517.Text))
         End If
         J001118.Text = StrConv(J001118.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001118.Text) Then
+        If Not Decimal.TryParse(J001118.Text, Nothing) Then
             J001118.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -878,7 +878,7 @@ Partial Public Class J08031F画
             J001118.Text = String.Format("{0:###,###,###,##0}", CDec(J001118.Text))
         End If
         J001218.Text = StrConv(J001218.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001218.Text) Then
+        If Not Decimal.TryParse(J001218.Text, Nothing) Then
             J001218.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -888,7 +888,7 @@ Partial Public Class J08031F画
             J001218.Text = String.Format("{0:###,###,###,##0}", CDec(J001218.Text))
         End If
         J001418.Text = StrConv(J001418.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001418.Text) Then
+        If Not Decimal.TryParse(J001418.Text, Nothing) Then
             J001418.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -898,7 +898,7 @@ Partial Public Class J08031F画
             J001418.Text = String.Format("{0:###,###,###,##0}", CDec(J001418.Text))
         End If
         J001518.Text = StrConv(J001518.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001518.Text) Then
+        If Not Decimal.TryParse(J001518.Text, Nothing) Then
             J001518.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -908,7 +908,7 @@ Partial Public Class J08031F画
             J001518.Text = String.Format("{0:###,###,###,##0}", CDec(J001518.Text))
         End If
         J001119.Text = StrConv(J001119.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001119.Text) Then
+        If Not Decimal.TryParse(J001119.Text, Nothing) Then
             J001119.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -918,7 +918,7 @@ Partial Public Class J08031F画
             J001119.Text = String.Format("{0:###,###,###,##0}", CDec(J001119.Text))
         End If
         J001219.Text = StrConv(J001219.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001219.Text) Then
+        If Not Decimal.TryParse(J001219.Text, Nothing) Then
             J001219.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -928,7 +928,7 @@ Partial Public Class J08031F画
             J001219.Text = String.Format("{0:###,###,###,##0}", CDec(J001219.Text))
         End If
         J001419.Text = StrConv(J001419.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001419.Text) Then
+        If Not Decimal.TryParse(J001419.Text, Nothing) Then
             J001419.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -938,7 +938,7 @@ Partial Public Class J08031F画
             J001419.Text = String.Format("{0:###,###,###,##0}", CDec(J001419.Text))
         End If
         J001519.Text = StrConv(J001519.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001519.Text) Then
+        If Not Decimal.TryParse(J001519.Text, Nothing) Then
             J001519.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -948,7 +948,7 @@ Partial Public Class J08031F画
             J001519.Text = String.Format("{0:###,###,###,##0}", CDec(J001519.Text))
         End If
         J001120.Text = StrConv(J001120.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001120.Text) Then
+        If Not Decimal.TryParse(J001120.Text, Nothing) Then
             J001120.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -958,7 +958,7 @@ Partial Public Class J08031F画
             J001120.Text = String.Format("{0:###,###,###,##0}", CDec(J001120.Text))
         End If
         J001220.Text = StrConv(J001220.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001220.Text) Then
+        If Not Decimal.TryParse(J001220.Text, Nothing) Then
             J001220.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -968,7 +968,7 @@ Partial Public Class J08031F画
             J001220.Text = String.Format("{0:###,###,###,##0}", CDec(J001220.Text))
         End If
         J001420.Text = StrConv(J001420.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001420.Text) Then
+        If Not Decimal.TryParse(J001420.Text, Nothing) Then
             J001420.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -978,7 +978,7 @@ Partial Public Class J08031F画
             J001420.Text = String.Format("{0:###,###,###,##0}", CDec(J001420.Text))
         End If
         J001520.Text = StrConv(J001520.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001520.Text) Then
+        If Not Decimal.TryParse(J001520.Text, Nothing) Then
             J001520.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -988,7 +988,7 @@ Partial Public Class J08031F画
             J001520.Text = String.Format("{0:###,###,###,##0}", CDec(J001520.Text))
         End If
         J001121.Text = StrConv(J001121.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001121.Text) Then
+        If Not Decimal.TryParse(J001121.Text, Nothing) Then
             J001121.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -998,7 +998,7 @@ Partial Public Class J08031F画
             J001121.Text = String.Format("{0:###,###,###,##0}", CDec(J001121.Text))
         End If
         J001221.Text = StrConv(J001221.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001221.Text) Then
+        If Not Decimal.TryParse(J001221.Text, Nothing) Then
             J001221.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -1008,7 +1008,7 @@ Partial Public Class J08031F画
             J001221.Text = String.Format("{0:###,###,###,##0}", CDec(J001221.Text))
         End If
         J001421.Text = StrConv(J001421.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001421.Text) Then
+        If Not Decimal.TryParse(J001421.Text, Nothing) Then
             J001421.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -1018,7 +1018,7 @@ Partial Public Class J08031F画
             J001421.Text = String.Format("{0:###,###,###,##0}", CDec(J001421.Text))
         End If
         J001521.Text = StrConv(J001521.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001521.Text) Then
+        If Not Decimal.TryParse(J001521.Text, Nothing) Then
             J001521.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -1028,7 +1028,7 @@ Partial Public Class J08031F画
             J001521.Text = String.Format("{0:###,###,###,##0}", CDec(J001521.Text))
         End If
         J001122.Text = StrConv(J001122.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001122.Text) Then
+        If Not Decimal.TryParse(J001122.Text, Nothing) Then
             J001122.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -1038,7 +1038,7 @@ Partial Public Class J08031F画
             J001122.Text = String.Format("{0:###,###,###,##0}", CDec(J001122.Text))
         End If
         J001222.Text = StrConv(J001222.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001222.Text) Then
+        If Not Decimal.TryParse(J001222.Text, Nothing) Then
             J001222.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -1048,7 +1048,7 @@ Partial Public Class J08031F画
             J001222.Text = String.Format("{0:###,###,###,##0}", CDec(J001222.Text))
         End If
         J001422.Text = StrConv(J001422.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001422.Text) Then
+        If Not Decimal.TryParse(J001422.Text, Nothing) Then
             J001422.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -1058,7 +1058,7 @@ Partial Public Class J08031F画
             J001422.Text = String.Format("{0:###,###,###,##0}", CDec(J001422.Text))
         End If
         J001522.Text = StrConv(J001522.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001522.Text) Then
+        If Not Decimal.TryParse(J001522.Text, Nothing) Then
             J001522.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -1068,7 +1068,7 @@ Partial Public Class J08031F画
             J001522.Text = String.Format("{0:###,###,###,##0}", CDec(J001522.Text))
         End If
         J001123.Text = StrConv(J001123.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001123.Text) Then
+        If Not Decimal.TryParse(J001123.Text, Nothing) Then
             J001123.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -1078,7 +1078,7 @@ Partial Public Class J08031F画
             J001123.Text = String.Format("{0:###,###,###,##0}", CDec(J001123.Text))
         End If
         J001223.Text = StrConv(J001223.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001223.Text) Then
+        If Not Decimal.TryParse(J001223.Text, Nothing) Then
             J001223.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -1088,7 +1088,7 @@ Partial Public Class J08031F画
             J001223.Text = String.Format("{0:###,###,###,##0}", CDec(J001223.Text))
         End If
         J001423.Text = StrConv(J001423.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001423.Text) Then
+        If Not Decimal.TryParse(J001423.Text, Nothing) Then
             J001423.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -1098,7 +1098,7 @@ Partial Public Class J08031F画
             J001423.Text = String.Format("{0:###,###,###,##0}", CDec(J001423.Text))
         End If
         J001523.Text = StrConv(J001523.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001523.Text) Then
+        If Not Decimal.TryParse(J001523.Text, Nothing) Then
             J001523.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -1108,7 +1108,7 @@ Partial Public Class J08031F画
             J001523.Text = String.Format("{0:###,###,###,##0}", CDec(J001523.Text))
         End If
         J001124.Text = StrConv(J001124.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001124.Text) Then
+        If Not Decimal.TryParse(J001124.Text, Nothing) Then
             J001124.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -1118,7 +1118,7 @@ Partial Public Class J08031F画
             J001124.Text = String.Format("{0:###,###,###,##0}", CDec(J001124.Text))
         End If
         J001224.Text = StrConv(J001224.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001224.Text) Then
+        If Not Decimal.TryParse(J001224.Text, Nothing) Then
             J001224.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -1128,7 +1128,7 @@ Partial Public Class J08031F画
             J001224.Text = String.Format("{0:###,###,###,##0}", CDec(J001224.Text))
         End If
         J001424.Text = StrConv(J001424.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001424.Text) Then
+        If Not Decimal.TryParse(J001424.Text, Nothing) Then
             J001424.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -1138,7 +1138,7 @@ Partial Public Class J08031F画
             J001424.Text = String.Format("{0:###,###,###,##0}", CDec(J001424.Text))
         End If
         J001524.Text = StrConv(J001524.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001524.Text) Then
+        If Not Decimal.TryParse(J001524.Text, Nothing) Then
             J001524.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -1148,7 +1148,7 @@ Partial Public Class J08031F画
             J001524.Text = String.Format("{0:###,###,###,##0}", CDec(J001524.Text))
         End If
         J001125.Text = StrConv(J001125.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001125.Text) Then
+        If Not Decimal.TryParse(J001125.Text, Nothing) Then
             J001125.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -1158,7 +1158,7 @@ Partial Public Class J08031F画
             J001125.Text = String.Format("{0:###,###,###,##0}", CDec(J001125.Text))
         End If
         J001225.Text = StrConv(J001225.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001225.Text) Then
+        If Not Decimal.TryParse(J001225.Text, Nothing) Then
             J001225.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -1168,7 +1168,7 @@ Partial Public Class J08031F画
             J001225.Text = String.Format("{0:###,###,###,##0}", CDec(J001225.Text))
         End If
         J001425.Text = StrConv(J001425.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001425.Text) Then
+        If Not Decimal.TryParse(J001425.Text, Nothing) Then
             J001425.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -1178,7 +1178,7 @@ Partial Public Class J08031F画
             J001425.Text = String.Format("{0:###,###,###,##0}", CDec(J001425.Text))
         End If
         J001525.Text = StrConv(J001525.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001525.Text) Then
+        If Not Decimal.TryParse(J001525.Text, Nothing) Then
             J001525.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -1188,7 +1188,7 @@ Partial Public Class J08031F画
             J001525.Text = String.Format("{0:###,###,###,##0}", CDec(J001525.Text))
         End If
         J001126.Text = StrConv(J001126.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001126.Text) Then
+        If Not Decimal.TryParse(J001126.Text, Nothing) Then
             J001126.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -1198,7 +1198,7 @@ Partial Public Class J08031F画
             J001126.Text = String.Format("{0:###,###,###,##0}", CDec(J001126.Text))
         End If
         J001226.Text = StrConv(J001226.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001226.Text) Then
+        If Not Decimal.TryParse(J001226.Text, Nothing) Then
             J001226.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -1208,7 +1208,7 @@ Partial Public Class J08031F画
             J001226.Text = String.Format("{0:###,###,###,##0}", CDec(J001226.Text))
         End If
         J001426.Text = StrConv(J001426.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001426.Text) Then
+        If Not Decimal.TryParse(J001426.Text, Nothing) Then
             J001426.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -1218,7 +1218,7 @@ Partial Public Class J08031F画
             J001426.Text = String.Format("{0:###,###,###,##0}", CDec(J001426.Text))
         End If
         J001526.Text = StrConv(J001526.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001526.Text) Then
+        If Not Decimal.TryParse(J001526.Text, Nothing) Then
             J001526.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -1228,7 +1228,7 @@ Partial Public Class J08031F画
             J001526.Text = String.Format("{0:###,###,###,##0}", CDec(J001526.Text))
         End If
         J001127.Text = StrConv(J001127.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001127.Text) Then
+        If Not Decimal.TryParse(J001127.Text, Nothing) Then
             J001127.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -1238,7 +1238,7 @@ Partial Public Class J08031F画
             J001127.Text = String.Format("{0:###,###,###,##0}", CDec(J001127.Text))
         End If
         J001227.Text = StrConv(J001227.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001227.Text) Then
+        If Not Decimal.TryParse(J001227.Text, Nothing) Then
             J001227.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -1248,7 +1248,7 @@ Partial Public Class J08031F画
             J001227.Text = String.Format("{0:###,###,###,##0}", CDec(J001227.Text))
         End If
         J001427.Text = StrConv(J001427.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001427.Text) Then
+        If Not Decimal.TryParse(J001427.Text, Nothing) Then
             J001427.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -1258,7 +1258,7 @@ Partial Public Class J08031F画
             J001427.Text = String.Format("{0:###,###,###,##0}", CDec(J001427.Text))
         End If
         J001527.Text = StrConv(J001527.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001527.Text) Then
+        If Not Decimal.TryParse(J001527.Text, Nothing) Then
             J001527.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -1268,7 +1268,7 @@ Partial Public Class J08031F画
             J001527.Text = String.Format("{0:###,###,###,##0}", CDec(J001527.Text))
         End If
         J001128.Text = StrConv(J001128.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001128.Text) Then
+        If Not Decimal.TryParse(J001128.Text, Nothing) Then
             J001128.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -1278,7 +1278,7 @@ Partial Public Class J08031F画
             J001128.Text = String.Format("{0:###,###,###,##0}", CDec(J001128.Text))
         End If
         J001228.Text = StrConv(J001228.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001228.Text) Then
+        If Not Decimal.TryParse(J001228.Text, Nothing) Then
             J001228.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -1288,7 +1288,7 @@ Partial Public Class J08031F画
             J001228.Text = String.Format("{0:###,###,###,##0}", CDec(J001228.Text))
         End If
         J001428.Text = StrConv(J001428.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001428.Text) Then
+        If Not Decimal.TryParse(J001428.Text, Nothing) Then
             J001428.Text = 0
             If Not blnErr Then
                 blnErr = True
@@ -1299,7 +1299,7 @@ Partial Public Class J08031F画
         End If
         ' This is the last box in the sequence. It gets focus only when no earlier box failed.
         J001528.Text = StrConv(J001528.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J001528.Text) Then
+        If Not Decimal.TryParse(J001528.Text, Nothing) Then
             J001528.Text = 0
             If Not blnErr Then
                 blnErr = True

@@ -24,7 +24,7 @@ Partial Public Class J08031画
         ' Full-width digits typed through a Japanese input method are made half-width first, so
         ' "１２３" is tested here as "123". An empty box fails this test, so a blank field counts as
         ' an error and is zeroed like any other non-number.
-        If Not IsNumeric(J0011.Text) Then
+        If Not Decimal.TryParse(J0011.Text, Nothing) Then
             ' The Integer 0 is converted to the text "0". The bad value is replaced rather than
             ' kept, so submitting the page again without edits passes, with zero in that field.
             J0011.Text = 0
@@ -46,7 +46,7 @@ Partial Public Class J08031画
         ' 公用車等
         J0012.Text = StrConv(J0012.Text, VbStrConv.Narrow)
         ' Same steps as the first field. A failure here takes the focus only if J0011 passed.
-        If Not IsNumeric(J0012.Text) Then
+        If Not Decimal.TryParse(J0012.Text, Nothing) Then
             J0012.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -58,7 +58,7 @@ Partial Public Class J08031画
 
         ' 走行通勤
         J0015.Text = StrConv(J0015.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0015.Text) Then
+        If Not Decimal.TryParse(J0015.Text, Nothing) Then
             J0015.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -70,7 +70,7 @@ Partial Public Class J08031画
 
         ' 集荷・配達
         J0016.Text = StrConv(J0016.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0016.Text) Then
+        If Not Decimal.TryParse(J0016.Text, Nothing) Then
             J0016.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -82,7 +82,7 @@ Partial Public Class J08031画
 
         ' 回送他
         J0017.Text = StrConv(J0017.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0017.Text) Then
+        If Not Decimal.TryParse(J0017.Text, Nothing) Then
             J0017.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -96,7 +96,7 @@ Partial Public Class J08031画
         J0031.Text = StrConv(J0031.Text, VbStrConv.Narrow)
         ' This group runs in the same order as the one above, so a bad field here is focused only
         ' when every field in the earlier group was numeric.
-        If Not IsNumeric(J0031.Text) Then
+        If Not Decimal.TryParse(J0031.Text, Nothing) Then
             J0031.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -110,7 +110,7 @@ Partial Public Class J08031画
 
         ' 公用車等
         J0032.Text = StrConv(J0032.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0032.Text) Then
+        If Not Decimal.TryParse(J0032.Text, Nothing) Then
             J0032.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -122,7 +122,7 @@ Partial Public Class J08031画
 
         ' 走行通勤
         J0035.Text = StrConv(J0035.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0035.Text) Then
+        If Not Decimal.TryParse(J0035.Text, Nothing) Then
             J0035.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -134,7 +134,7 @@ Partial Public Class J08031画
 
         ' 集荷・配達
         J0036.Text = StrConv(J0036.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0036.Text) Then
+        If Not Decimal.TryParse(J0036.Text, Nothing) Then
             J0036.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -146,7 +146,7 @@ Partial Public Class J08031画
 
         ' 回送他
         J0037.Text = StrConv(J0037.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0037.Text) Then
+        If Not Decimal.TryParse(J0037.Text, Nothing) Then
             J0037.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -160,7 +160,7 @@ Partial Public Class J08031画
         J0051.Text = StrConv(J0051.Text, VbStrConv.Narrow)
         ' Each group is handled in the same order, and the check does not stop at a failure, so
         ' fields after the first bad one are still normalized.
-        If Not IsNumeric(J0051.Text) Then
+        If Not Decimal.TryParse(J0051.Text, Nothing) Then
             J0051.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -172,7 +172,7 @@ Partial Public Class J08031画
 
         ' 公用車等
         J0052.Text = StrConv(J0052.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0052.Text) Then
+        If Not Decimal.TryParse(J0052.Text, Nothing) Then
             J0052.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -184,7 +184,7 @@ Partial Public Class J08031画
 
         ' 走行通勤
         J0055.Text = StrConv(J0055.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0055.Text) Then
+        If Not Decimal.TryParse(J0055.Text, Nothing) Then
             J0055.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -196,7 +196,7 @@ Partial Public Class J08031画
 
         ' 集荷・配達
         J0056.Text = StrConv(J0056.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0056.Text) Then
+        If Not Decimal.TryParse(J0056.Text, Nothing) Then
             J0056.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -208,7 +208,7 @@ Partial Public Class J08031画
 
         ' 回送他
         J0057.Text = StrConv(J0057.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0057.Text) Then
+        If Not Decimal.TryParse(J0057.Text, Nothing) Then
             J0057.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -222,7 +222,7 @@ Partial Public Class J08031画
         J0071.Text = StrConv(J0071.Text, VbStrConv.Narrow)
         ' This group has no fifth field. Its last block is J0076, and the next group starts right
         ' after it.
-        If Not IsNumeric(J0071.Text) Then
+        If Not Decimal.TryParse(J0071.Text, Nothing) Then
             J0071.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -234,7 +234,7 @@ Partial Public Class J08031画
 
         ' 公用車等
         J0072.Text = StrConv(J0072.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0072.Text) Then
+        If Not Decimal.TryParse(J0072.Text, Nothing) Then
             J0072.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -246,7 +246,7 @@ Partial Public Class J08031画
 
         ' 走行通勤
         J0075.Text = StrConv(J0075.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0075.Text) Then
+        If Not Decimal.TryParse(J0075.Text, Nothing) Then
             J0075.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -258,7 +258,7 @@ Partial Public Class J08031画
 
         ' 集荷・配達
         J0076.Text = StrConv(J0076.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0076.Text) Then
+        If Not Decimal.TryParse(J0076.Text, Nothing) Then
             J0076.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -271,7 +271,7 @@ Partial Public Class J08031画
         ' 区間
         J0091.Text = StrConv(J0091.Text, VbStrConv.Narrow)
         ' The layout here matches the group above: four fields, with J0096 last.
-        If Not IsNumeric(J0091.Text) Then
+        If Not Decimal.TryParse(J0091.Text, Nothing) Then
             J0091.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -283,7 +283,7 @@ Partial Public Class J08031画
 
         ' 公用車等
         J0092.Text = StrConv(J0092.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0092.Text) Then
+        If Not Decimal.TryParse(J0092.Text, Nothing) Then
             J0092.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -295,7 +295,7 @@ Partial Public Class J08031画
 
         ' 走行通勤
         J0095.Text = StrConv(J0095.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0095.Text) Then
+        If Not Decimal.TryParse(J0095.Text, Nothing) Then
             J0095.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -307,7 +307,7 @@ Partial Public Class J08031画
 
         ' 集荷・配達
         J0096.Text = StrConv(J0096.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0096.Text) Then
+        If Not Decimal.TryParse(J0096.Text, Nothing) Then
             J0096.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -320,7 +320,7 @@ Partial Public Class J08031画
         ' 区間
         J0111.Text = StrConv(J0111.Text, VbStrConv.Narrow)
         ' The layout here matches the two groups above: four fields, with J0116 last.
-        If Not IsNumeric(J0111.Text) Then
+        If Not Decimal.TryParse(J0111.Text, Nothing) Then
             J0111.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -332,7 +332,7 @@ Partial Public Class J08031画
 
         ' 公用車等
         J0112.Text = StrConv(J0112.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0112.Text) Then
+        If Not Decimal.TryParse(J0112.Text, Nothing) Then
             J0112.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -344,7 +344,7 @@ Partial Public Class J08031画
 
         ' 走行通勤
         J0115.Text = StrConv(J0115.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0115.Text) Then
+        If Not Decimal.TryParse(J0115.Text, Nothing) Then
             J0115.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -356,7 +356,7 @@ Partial Public Class J08031画
 
         ' 集荷・配達
         J0116.Text = StrConv(J0116.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0116.Text) Then
+        If Not Decimal.TryParse(J0116.Text, Nothing) Then
             J0116.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -369,7 +369,7 @@ Partial Public Class J08031画
         ' 区間
         J0131.Text = StrConv(J0131.Text, VbStrConv.Narrow)
         ' From this group on, each group has five fields again, ending with a 7 suffix.
-        If Not IsNumeric(J0131.Text) Then
+        If Not Decimal.TryParse(J0131.Text, Nothing) Then
             J0131.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -381,7 +381,7 @@ Partial Public Class J08031画
 
         ' 公用車等
         J0132.Text = StrConv(J0132.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0132.Text) Then
+        If Not Decimal.TryParse(J0132.Text, Nothing) Then
             J0132.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -393,7 +393,7 @@ Partial Public Class J08031画
 
         ' 走行通勤
         J0135.Text = StrConv(J0135.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0135.Text) Then
+        If Not Decimal.TryParse(J0135.Text, Nothing) Then
             J0135.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -405,7 +405,7 @@ Partial Public Class J08031画
 
         ' 集荷・配達
         J0136.Text = StrConv(J0136.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0136.Text) Then
+        If Not Decimal.TryParse(J0136.Text, Nothing) Then
             J0136.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -417,7 +417,7 @@ Partial Public Class J08031画
 
         ' 回送他
         J0137.Text = StrConv(J0137.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0137.Text) Then
+        If Not Decimal.TryParse(J0137.Text, Nothing) Then
             J0137.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -432,7 +432,7 @@ Partial Public Class J08031画
         J0141.Text = StrConv(J0141.Text, VbStrConv.Narrow)
         ' A field late in the page receives focus only if every field before it passed, even when
         ' several fields are wrong.
-        If Not IsNumeric(J0141.Text) Then
+        If Not Decimal.TryParse(J0141.Text, Nothing) Then
             J0141.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -444,7 +444,7 @@ Partial Public Class J08031画
 
         ' 公用車等
         J0142.Text = StrConv(J0142.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0142.Text) Then
+        If Not Decimal.TryParse(J0142.Text, Nothing) Then
             J0142.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -456,7 +456,7 @@ Partial Public Class J08031画
 
         ' 走行通勤
         J0145.Text = StrConv(J0145.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0145.Text) Then
+        If Not Decimal.TryParse(J0145.Text, Nothing) Then
             J0145.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -468,7 +468,7 @@ Partial Public Class J08031画
 
         ' 集荷・配達
         J0146.Text = StrConv(J0146.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0146.Text) Then
+        If Not Decimal.TryParse(J0146.Text, Nothing) Then
             J0146.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -480,7 +480,7 @@ Partial Public Class J08031画
 
         ' 回送他
         J0147.Text = StrConv(J0147.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0147.Text) Then
+        If Not Decimal.TryParse(J0147.Text, Nothing) Then
             J0147.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -495,7 +495,7 @@ Partial Public Class J08031画
         J0161.Text = StrConv(J0161.Text, VbStrConv.Narrow)
         ' Same steps again. Any value that passes is rewritten in grouped form before the result
         ' is decided.
-        If Not IsNumeric(J0161.Text) Then
+        If Not Decimal.TryParse(J0161.Text, Nothing) Then
             J0161.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -507,7 +507,7 @@ Partial Public Class J08031画
 
         ' 公用車等
         J0162.Text = StrConv(J0162.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0162.Text) Then
+        If Not Decimal.TryParse(J0162.Text, Nothing) Then
             J0162.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -519,7 +519,7 @@ Partial Public Class J08031画
 
         ' 走行通勤
         J0165.Text = StrConv(J0165.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0165.Text) Then
+        If Not Decimal.TryParse(J0165.Text, Nothing) Then
             J0165.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -531,7 +531,7 @@ Partial Public Class J08031画
 
         ' 集荷・配達
         J0166.Text = StrConv(J0166.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0166.Text) Then
+        If Not Decimal.TryParse(J0166.Text, Nothing) Then
             J0166.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -543,7 +543,7 @@ Partial Public Class J08031画
 
         ' 回送他
         J0167.Text = StrConv(J0167.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0167.Text) Then
+        If Not Decimal.TryParse(J0167.Text, Nothing) Then
             J0167.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -556,7 +556,7 @@ Partial Public Class J08031画
         ' 区間
         J0171.Text = StrConv(J0171.Text, VbStrConv.Narrow)
         ' Last group. Its fields are checked after all the others, so they rank lowest for focus.
-        If Not IsNumeric(J0171.Text) Then
+        If Not Decimal.TryParse(J0171.Text, Nothing) Then
             J0171.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -568,7 +568,7 @@ Partial Public Class J08031画
 
         ' 公用車等
         J0172.Text = StrConv(J0172.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0172.Text) Then
+        If Not Decimal.TryParse(J0172.Text, Nothing) Then
             J0172.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -580,7 +580,7 @@ Partial Public Class J08031画
 
         ' 走行通勤
         J0175.Text = StrConv(J0175.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0175.Text) Then
+        If Not Decimal.TryParse(J0175.Text, Nothing) Then
             J0175.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -592,7 +592,7 @@ Partial Public Class J08031画
 
         ' 集荷・配達
         J0176.Text = StrConv(J0176.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J0176.Text) Then
+        If Not Decimal.TryParse(J0176.Text, Nothing) Then
             J0176.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -605,7 +605,7 @@ Partial Public Class J08031画
         ' 回送
         J0177.Text = StrConv(J0177.Text, VbStrConv.Narrow)
         ' Final field. A failure here sets ErrObj only when every field above was numeric.
-        If Not IsNumeric(J0177.Text) Then
+        If Not Decimal.TryParse(J0177.Text, Nothing) Then
             J0177.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True

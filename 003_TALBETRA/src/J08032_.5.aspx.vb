@@ -19,13 +19,13 @@ Partial Public Class J08032画
         Dim wFocus As TextBox = Nothing
 
         ' Conversion runs before the numeric test so that full-width digits, signs and commas from
-        ' an IME can pass IsNumeric and Decimal.Parse. The converted text is written back into the
+        ' an IME can pass Decimal.TryParse and Decimal.Parse. The converted text is written back into the
         ' field.
         J0011.Text = StrConv(J0011.Text, vbNarrow) '全角→半角
         ' Empty or blank input fails this test, so a field left empty is set to 0 and counts as an
         ' error that raises the alert. Text already grouped by an earlier pass, such as "1,234",
         ' passes here and in Decimal.Parse, so checking the page again keeps the same value.
-        If IsNumeric(J0011.Text) = False Then
+        If Decimal.TryParse(J0011.Text, Nothing) = False Then
             ' The user's entry is discarded. If the user submits again without retyping, this
             ' field holds "0" and passes, so it is kept as zero.
             J0011.Text = CStr(0)
@@ -46,7 +46,7 @@ Partial Public Class J08032画
         ' Each block repeats the same steps for one field. A new field needs its own block, placed
         ' at the point where its focus priority should be.
         J0012.Text = StrConv(J0012.Text, vbNarrow) '全角→半角
-        If IsNumeric(J0012.Text) = False Then
+        If Decimal.TryParse(J0012.Text, Nothing) = False Then
             J0012.Text = CStr(0)
             If wErrF = False Then
                 wErrF = True
@@ -56,7 +56,7 @@ Partial Public Class J08032画
             J0012.Text = String.Format("{0:###,###,###,##0}", CDec(J0012.Text))
         End If
         J0015.Text = StrConv(J0015.Text, vbNarrow) '全角→半角
-        If IsNumeric(J0015.Text) = False Then
+        If Decimal.TryParse(J0015.Text, Nothing) = False Then
             J0015.Text = CStr(0)
             If wErrF = False Then
                 wErrF = True
@@ -66,7 +66,7 @@ Partial Public Class J08032画
             J0015.Text = String.Format("{0:###,###,###,##0}", CDec(J0015.Text))
         End If
         J0016.Text = StrConv(J0016.Text, vbNarrow) '全角→半角
-        If IsNumeric(J0016.Text) = False Then
+        If Decimal.TryParse(J0016.Text, Nothing) = False Then
             J0016.Text = CStr(0)
             If wErrF = False Then
                 wErrF = True
@@ -76,7 +76,7 @@ Partial Public Class J08032画
             J0016.Text = String.Format("{0:###,###,###,##0}", CDec(J0016.Text))
         End If
         J0017.Text = StrConv(J0017.Text, vbNarrow) '全角→半角
-        If IsNumeric(J0017.Text) = False Then
+        If Decimal.TryParse(J0017.Text, Nothing) = False Then
             J0017.Text = CStr(0)
             If wErrF = False Then
                 wErrF = True
@@ -86,7 +86,7 @@ Partial Public Class J08032画
             J0017.Text = String.Format("{0:###,###,###,##0}", CDec(J0017.Text))
         End If
         J0031.Text = StrConv(J0031.Text, vbNarrow) '全角→半角
-        If IsNumeric(J0031.Text) = False Then
+        If Decimal.TryParse(J0031.Text, Nothing) = False Then
             J0031.Text = CStr(0)
             If wErrF = False Then
                 wErrF = True
@@ -96,7 +96,7 @@ Partial Public Class J08032画
             J0031.Text = String.Format("{0:###,###,###,##0}", CDec(J0031.Text))
         End If
         J0032.Text = StrConv(J0032.Text, vbNarrow) '全角→半角
-        If IsNumeric(J0032.Text) = False Then
+        If Decimal.TryParse(J0032.Text, Nothing) = False Then
             J0032.Text = CStr(0)
             If wErrF = False Then
                 wErrF = True
@@ -106,7 +106,7 @@ Partial Public Class J08032画
             J0032.Text = String.Format("{0:###,###,###,##0}", CDec(J0032.Text))
         End If
         J0035.Text = StrConv(J0035.Text, vbNarrow) '全角→半角
-        If IsNumeric(J0035.Text) = False Then
+        If Decimal.TryParse(J0035.Text, Nothing) = False Then
             J0035.Text = CStr(0)
             If wErrF = False Then
                 wErrF = True
@@ -116,7 +116,7 @@ Partial Public Class J08032画
             J0035.Text = String.Format("{0:###,###,###,##0}", CDec(J0035.Text))
         End If
         J0036.Text = StrConv(J0036.Text, vbNarrow) '全角→半角
-        If IsNumeric(J0036.Text) = False Then
+        If Decimal.TryParse(J0036.Text, Nothing) = False Then
             J0036.Text = CStr(0)
             If wErrF = False Then
                 wErrF = True
@@ -126,7 +126,7 @@ Partial Public Class J08032画
             J0036.Text = String.Format("{0:###,###,###,##0}", CDec(J0036.Text))
         End If
         J0037.Text = StrConv(J0037.Text, vbNarrow) '全角→半角
-        If IsNumeric(J0037.Text) = False Then
+        If Decimal.TryParse(J0037.Text, Nothing) = False Then
             J0037.Text = CStr(0)
             If wErrF = False Then
                 wErrF = True
@@ -136,7 +136,7 @@ Partial Public Class J08032画
             J0037.Text = String.Format("{0:###,###,###,##0}", CDec(J0037.Text))
         End If
         J0051.Text = StrConv(J0051.Text, vbNarrow) '全角→半角
-        If IsNumeric(J0051.Text) = False Then
+        If Decimal.TryParse(J0051.Text, Nothing) = False Then
             J0051.Text = CStr(0)
             If wErrF = False Then
                 wErrF = True
@@ -146,7 +146,7 @@ Partial Public Class J08032画
             J0051.Text = String.Format("{0:###,###,###,##0}", CDec(J0051.Text))
         End If
         J0052.Text = StrConv(J0052.Text, vbNarrow) '全角→半角
-        If IsNumeric(J0052.Text) = False Then
+        If Decimal.TryParse(J0052.Text, Nothing) = False Then
             J0052.Text = CStr(0)
             If wErrF = False Then
                 wErrF = True
@@ -156,7 +156,7 @@ Partial Public Class J08032画
             J0052.Text = String.Format("{0:###,###,###,##0}", CDec(J0052.Text))
         End If
         J0055.Text = StrConv(J0055.Text, vbNarrow) '全角→半角
-        If IsNumeric(J0055.Text) = False Then
+        If Decimal.TryParse(J0055.Text, Nothing) = False Then
             J0055.Text = CStr(0)
             If wErrF = False Then
                 wErrF = True
@@ -166,7 +166,7 @@ Partial Public Class J08032画
             J0055.Text = String.Format("{0:###,###,###,##0}", CDec(J0055.Text))
         End If
         J0056.Text = StrConv(J0056.Text, vbNarrow) '全角→半角
-        If IsNumeric(J0056.Text) = False Then
+        If Decimal.TryParse(J0056.Text, Nothing) = False Then
             J0056.Text = CStr(0)
             If wErrF = False Then
                 wErrF = True
@@ -176,7 +176,7 @@ Partial Public Class J08032画
             J0056.Text = String.Format("{0:###,###,###,##0}", CDec(J0056.Text))
         End If
         J0057.Text = StrConv(J0057.Text, vbNarrow) '全角→半角
-        If IsNumeric(J0057.Text) = False Then
+        If Decimal.TryParse(J0057.Text, Nothing) = False Then
             J0057.Text = CStr(0)
             If wErrF = False Then
                 wErrF = True
@@ -186,7 +186,7 @@ Partial Public Class J08032画
             J0057.Text = String.Format("{0:###,###,###,##0}", CDec(J0057.Text))
         End If
         J0071.Text = StrConv(J0071.Text, vbNarrow) '全角→半角
-        If IsNumeric(J0071.Text) = False Then
+        If Decimal.TryParse(J0071.Text, Nothing) = False Then
             J0071.Text = CStr(0)
             If wErrF = False Then
                 wErrF = True
@@ -196,7 +196,7 @@ Partial Public Class J08032画
             J0071.Text = String.Format("{0:###,###,###,##0}", CDec(J0071.Text))
         End If
         J0072.Text = StrConv(J0072.Text, vbNarrow) '全角→半角
-        If IsNumeric(J0072.Text) = False Then
+        If Decimal.TryParse(J0072.Text, Nothing) = False Then
             J0072.Text = CStr(0)
             If wErrF = False Then
                 wErrF = True
@@ -206,7 +206,7 @@ Partial Public Class J08032画
             J0072.Text = String.Format("{0:###,###,###,##0}", CDec(J0072.Text))
         End If
         J0075.Text = StrConv(J0075.Text, vbNarrow) '全角→半角
-        If IsNumeric(J0075.Text) = False Then
+        If Decimal.TryParse(J0075.Text, Nothing) = False Then
             J0075.Text = CStr(0)
             If wErrF = False Then
                 wErrF = True
@@ -216,7 +216,7 @@ Partial Public Class J08032画
             J0075.Text = String.Format("{0:###,###,###,##0}", CDec(J0075.Text))
         End If
         J0076.Text = StrConv(J0076.Text, vbNarrow) '全角→半角
-        If IsNumeric(J0076.Text) = False Then
+        If Decimal.TryParse(J0076.Text, Nothing) = False Then
             J0076.Text = CStr(0)
             If wErrF = False Then
                 wErrF = True
@@ -226,7 +226,7 @@ Partial Public Class J08032画
             J0076.Text = String.Format("{0:###,###,###,##0}", CDec(J0076.Text))
         End If
         J0091.Text = StrConv(J0091.Text, vbNarrow) '全角→半角
-        If IsNumeric(J0091.Text) = False Then
+        If Decimal.TryParse(J0091.Text, Nothing) = False Then
             J0091.Text = CStr(0)
             If wErrF = False Then
                 wErrF = True
@@ -236,7 +236,7 @@ Partial Public Class J08032画
             J0091.Text = String.Format("{0:###,###,###,##0}", CDec(J0091.Text))
         End If
         J0092.Text = StrConv(J0092.Text, vbNarrow) '全角→半角
-        If IsNumeric(J0092.Text) = False Then
+        If Decimal.TryParse(J0092.Text, Nothing) = False Then
             J0092.Text = CStr(0)
             If wErrF = False Then
                 wErrF = True
@@ -246,7 +246,7 @@ Partial Public Class J08032画
             J0092.Text = String.Format("{0:###,###,###,##0}", CDec(J0092.Text))
         End If
         J0095.Text = StrConv(J0095.Text, vbNarrow) '全角→半角
-        If IsNumeric(J0095.Text) = False Then
+        If Decimal.TryParse(J0095.Text, Nothing) = False Then
             J0095.Text = CStr(0)
             If wErrF = False Then
                 wErrF = True
@@ -256,7 +256,7 @@ Partial Public Class J08032画
             J0095.Text = String.Format("{0:###,###,###,##0}", CDec(J0095.Text))
         End If
         J0096.Text = StrConv(J0096.Text, vbNarrow) '全角→半角
-        If IsNumeric(J0096.Text) = False Then
+        If Decimal.TryParse(J0096.Text, Nothing) = False Then
             J0096.Text = CStr(0)
             If wErrF = False Then
                 wErrF = True
@@ -266,7 +266,7 @@ Partial Public Class J08032画
             J0096.Text = String.Format("{0:###,###,###,##0}", CDec(J0096.Text))
         End If
         J0111.Text = StrConv(J0111.Text, vbNarrow) '全角→半角
-        If IsNumeric(J0111.Text) = False Then
+        If Decimal.TryParse(J0111.Text, Nothing) = False Then
             J0111.Text = CStr(0)
             If wErrF = False Then
                 wErrF = True
@@ -276,7 +276,7 @@ Partial Public Class J08032画
             J0111.Text = String.Format("{0:###,###,###,##0}", CDec(J0111.Text))
         End If
         J0112.Text = StrConv(J0112.Text, vbNarrow) '全角→半角
-        If IsNumeric(J0112.Text) = False Then
+        If Decimal.TryParse(J0112.Text, Nothing) = False Then
             J0112.Text = CStr(0)
             If wErrF = False Then
                 wErrF = True
@@ -286,7 +286,7 @@ Partial Public Class J08032画
             J0112.Text = String.Format("{0:###,###,###,##0}", CDec(J0112.Text))
         End If
         J0115.Text = StrConv(J0115.Text, vbNarrow) '全角→半角
-        If IsNumeric(J0115.Text) = False Then
+        If Decimal.TryParse(J0115.Text, Nothing) = False Then
             J0115.Text = CStr(0)
             If wErrF = False Then
                 wErrF = True
@@ -296,7 +296,7 @@ Partial Public Class J08032画
             J0115.Text = String.Format("{0:###,###,###,##0}", CDec(J0115.Text))
         End If
         J0116.Text = StrConv(J0116.Text, vbNarrow) '全角→半角
-        If IsNumeric(J0116.Text) = False Then
+        If Decimal.TryParse(J0116.Text, Nothing) = False Then
             J0116.Text = CStr(0)
             If wErrF = False Then
                 wErrF = True
@@ -306,7 +306,7 @@ Partial Public Class J08032画
             J0116.Text = String.Format("{0:###,###,###,##0}", CDec(J0116.Text))
         End If
         J0131.Text = StrConv(J0131.Text, vbNarrow) '全角→半角
-        If IsNumeric(J0131.Text) = False Then
+        If Decimal.TryParse(J0131.Text, Nothing) = False Then
             J0131.Text = CStr(0)
             If wErrF = False Then
                 wErrF = True
@@ -316,7 +316,7 @@ Partial Public Class J08032画
             J0131.Text = String.Format("{0:###,###,###,##0}", CDec(J0131.Text))
         End If
         J0132.Text = StrConv(J0132.Text, vbNarrow) '全角→半角
-        If IsNumeric(J0132.Text) = False Then
+        If Decimal.TryParse(J0132.Text, Nothing) = False Then
             J0132.Text = CStr(0)
             If wErrF = False Then
                 wErrF = True
@@ -326,7 +326,7 @@ Partial Public Class J08032画
             J0132.Text = String.Format("{0:###,###,###,##0}", CDec(J0132.Text))
         End If
         J0135.Text = StrConv(J0135.Text, vbNarrow) '全角→半角
-        If IsNumeric(J0135.Text) = False Then
+        If Decimal.TryParse(J0135.Text, Nothing) = False Then
             J0135.Text = CStr(0)
             If wErrF = False Then
                 wErrF = True
@@ -336,7 +336,7 @@ Partial Public Class J08032画
             J0135.Text = String.Format("{0:###,###,###,##0}", CDec(J0135.Text))
         End If
         J0136.Text = StrConv(J0136.Text, vbNarrow) '全角→半角
-        If IsNumeric(J0136.Text) = False Then
+        If Decimal.TryParse(J0136.Text, Nothing) = False Then
             J0136.Text = CStr(0)
             If wErrF = False Then
                 wErrF = True
@@ -346,7 +346,7 @@ Partial Public Class J08032画
             J0136.Text = String.Format("{0:###,###,###,##0}", CDec(J0136.Text))
         End If
         J0137.Text = StrConv(J0137.Text, vbNarrow) '全角→半角
-        If IsNumeric(J0137.Text) = False Then
+        If Decimal.TryParse(J0137.Text, Nothing) = False Then
             J0137.Text = CStr(0)
             If wErrF = False Then
                 wErrF = True
@@ -356,7 +356,7 @@ Partial Public Class J08032画
             J0137.Text = String.Format("{0:###,###,###,##0}", CDec(J0137.Text))
         End If
         J0141.Text = StrConv(J0141.Text, vbNarrow) '全角→半角
-        If IsNumeric(J0141.Text) = False Then
+        If Decimal.TryParse(J0141.Text, Nothing) = False Then
             J0141.Text = CStr(0)
             If wErrF = False Then
                 wErrF = True
@@ -366,7 +366,7 @@ Partial Public Class J08032画
             J0141.Text = String.Format("{0:###,###,###,##0}", CDec(J0141.Text))
         End If
         J0142.Text = StrConv(J0142.Text, vbNarrow) '全角→半角
-        If IsNumeric(J0142.Text) = False Then
+        If Decimal.TryParse(J0142.Text, Nothing) = False Then
             J0142.Text = CStr(0)
             If wErrF = False Then
                 wErrF = True
@@ -376,7 +376,7 @@ Partial Public Class J08032画
             J0142.Text = String.Format("{0:###,###,###,##0}", CDec(J0142.Text))
         End If
         J0145.Text = StrConv(J0145.Text, vbNarrow) '全角→半角
-        If IsNumeric(J0145.Text) = False Then
+        If Decimal.TryParse(J0145.Text, Nothing) = False Then
             J0145.Text = CStr(0)
             If wErrF = False Then
                 wErrF = True
@@ -386,7 +386,7 @@ Partial Public Class J08032画
             J0145.Text = String.Format("{0:###,###,###,##0}", CDec(J0145.Text))
         End If
         J0146.Text = StrConv(J0146.Text, vbNarrow) '全角→半角
-        If IsNumeric(J0146.Text) = False Then
+        If Decimal.TryParse(J0146.Text, Nothing) = False Then
             J0146.Text = CStr(0)
             If wErrF = False Then
                 wErrF = True
@@ -396,7 +396,7 @@ Partial Public Class J08032画
             J0146.Text = String.Format("{0:###,###,###,##0}", CDec(J0146.Text))
         End If
         J0147.Text = StrConv(J0147.Text, vbNarrow) '全角→半角
-        If IsNumeric(J0147.Text) = False Then
+        If Decimal.TryParse(J0147.Text, Nothing) = False Then
             J0147.Text = CStr(0)
             If wErrF = False Then
                 wErrF = True
@@ -406,7 +406,7 @@ Partial Public Class J08032画
             J0147.Text = String.Format("{0:###,###,###,##0}", CDec(J0147.Text))
         End If
         J0161.Text = StrConv(J0161.Text, vbNarrow) '全角→半角
-        If IsNumeric(J0161.Text) = False Then
+        If Decimal.TryParse(J0161.Text, Nothing) = False Then
             J0161.Text = CStr(0)
             If wErrF = False Then
                 wErrF = True
@@ -416,7 +416,7 @@ Partial Public Class J08032画
             J0161.Text = String.Format("{0:###,###,###,##0}", CDec(J0161.Text))
         End If
         J0162.Text = StrConv(J0162.Text, vbNarrow) '全角→半角
-        If IsNumeric(J0162.Text) = False Then
+        If Decimal.TryParse(J0162.Text, Nothing) = False Then
             J0162.Text = CStr(0)
             If wErrF = False Then
                 wErrF = True
@@ -426,7 +426,7 @@ Partial Public Class J08032画
             J0162.Text = String.Format("{0:###,###,###,##0}", CDec(J0162.Text))
         End If
         J0165.Text = StrConv(J0165.Text, vbNarrow) '全角→半角
-        If IsNumeric(J0165.Text) = False Then
+        If Decimal.TryParse(J0165.Text, Nothing) = False Then
             J0165.Text = CStr(0)
             If wErrF = False Then
                 wErrF = True
@@ -436,7 +436,7 @@ Partial Public Class J08032画
             J0165.Text = String.Format("{0:###,###,###,##0}", CDec(J0165.Text))
         End If
         J0166.Text = StrConv(J0166.Text, vbNarrow) '全角→半角
-        If IsNumeric(J0166.Text) = False Then
+        If Decimal.TryParse(J0166.Text, Nothing) = False Then
             J0166.Text = CStr(0)
             If wErrF = False Then
                 wErrF = True
@@ -446,7 +446,7 @@ Partial Public Class J08032画
             J0166.Text = String.Format("{0:###,###,###,##0}", CDec(J0166.Text))
         End If
         J0167.Text = StrConv(J0167.Text, vbNarrow) '全角→半角
-        If IsNumeric(J0167.Text) = False Then
+        If Decimal.TryParse(J0167.Text, Nothing) = False Then
             J0167.Text = CStr(0)
             If wErrF = False Then
                 wErrF = True
@@ -456,7 +456,7 @@ Partial Public Class J08032画
             J0167.Text = String.Format("{0:###,###,###,##0}", CDec(J0167.Text))
         End If
         J0171.Text = StrConv(J0171.Text, vbNarrow) '全角→半角
-        If IsNumeric(J0171.Text) = False Then
+        If Decimal.TryParse(J0171.Text, Nothing) = False Then
             J0171.Text = CStr(0)
             If wErrF = False Then
                 wErrF = True
@@ -466,7 +466,7 @@ Partial Public Class J08032画
             J0171.Text = String.Format("{0:###,###,###,##0}", CDec(J0171.Text))
         End If
         J0172.Text = StrConv(J0172.Text, vbNarrow) '全角→半角
-        If IsNumeric(J0172.Text) = False Then
+        If Decimal.TryParse(J0172.Text, Nothing) = False Then
             J0172.Text = CStr(0)
             If wErrF = False Then
                 wErrF = True
@@ -476,7 +476,7 @@ Partial Public Class J08032画
             J0172.Text = String.Format("{0:###,###,###,##0}", CDec(J0172.Text))
         End If
         J0175.Text = StrConv(J0175.Text, vbNarrow) '全角→半角
-        If IsNumeric(J0175.Text) = False Then
+        If Decimal.TryParse(J0175.Text, Nothing) = False Then
             J0175.Text = CStr(0)
             If wErrF = False Then
                 wErrF = True
@@ -486,7 +486,7 @@ Partial Public Class J08032画
             J0175.Text = String.Format("{0:###,###,###,##0}", CDec(J0175.Text))
         End If
         J0176.Text = StrConv(J0176.Text, vbNarrow) '全角→半角
-        If IsNumeric(J0176.Text) = False Then
+        If Decimal.TryParse(J0176.Text, Nothing) = False Then
             J0176.Text = CStr(0)
             If wErrF = False Then
                 wErrF = True
@@ -496,7 +496,7 @@ Partial Public Class J08032画
             J0176.Text = String.Format("{0:###,###,###,##0}", CDec(J0176.Text))
         End If
         J0177.Text = StrConv(J0177.Text, vbNarrow) '全角→半角
-        If IsNumeric(J0177.Text) = False Then
+        If Decimal.TryParse(J0177.Text, Nothing) = False Then
             J0177.Text = CStr(0)
             If wErrF = False Then
                 wErrF = True

@@ -13,7 +13,7 @@ Partial Public Class J0804画
 
         '使用宣言
         Dim Kekka As Boolean   '関数戻り値
-        ' Holds only the IsNumeric result of the field being checked. Each block overwrites it, so
+        ' Holds only the Decimal.TryParse result of the field being checked. Each block overwrites it, so
         ' no state passes between fields. Whether any field failed is kept in FocusChk.
         Dim Ingle As Boolean   'エラーチェック中間
         ' Holds the first field that failed. It stays Nothing while FocusChk is False.
@@ -32,7 +32,7 @@ Partial Public Class J0804画
         ' full-width digits therefore reaches the format step below already converted. An empty
         ' field fails this test, so a blank amount counts as an entry error and becomes 0 rather
         ' than staying blank.
-        Ingle = IsNumeric(J0011.Text)
+        Ingle = Decimal.TryParse(J0011.Text, Nothing)
         If Ingle = False Then
             '全角の場合、半角に変換するが、英字で入力された場合、数値に変換できない
             J0011.Text = 0
@@ -47,14 +47,12 @@ Partial Public Class J0804画
             ' Rounds away any fraction and adds group separators. For example, 1234567.6 gives
             ' "1,234,568", 0 gives "0" through the final 0 placeholder, and -1500 gives "-1,500".
             ' CDec accepts group separators, so a value already formatted by an earlier call
-            ' parses back to itself and this step can safely run again. Text that IsNumeric
-            ' accepts but Decimal cannot hold makes CDec throw, and nothing in this function
-            ' catches it.
+            ' parses back to itself and this step can safely run again.
             J0011.Text = String.Format("{0:###,###,###,##0}", CDec(J0011.Text))
         End If
         'STEP2008 入力内容が、半角に変換できるか
         J0012.Text = StrConv(J0012.Text, vbNarrow)
-        Ingle = IsNumeric(J0012.Text)
+        Ingle = Decimal.TryParse(J0012.Text, Nothing)
         If Ingle = False Then
             '全角の場合、半角に変換するが、英字で入力された場合、数値に変換できない
             J0012.Text = 0
@@ -69,7 +67,7 @@ Partial Public Class J0804画
         End If
         'STEP2009 入力内容が、半角に変換できるか
         J0015.Text = StrConv(J0015.Text, vbNarrow)
-        Ingle = IsNumeric(J0015.Text)
+        Ingle = Decimal.TryParse(J0015.Text, Nothing)
         If Ingle = False Then
             '全角の場合、半角に変換するが、英字で入力された場合、数値に変換できない
             J0015.Text = 0
@@ -82,7 +80,7 @@ Partial Public Class J0804画
         End If
         'STEP2010 入力内容が、半角に変換できるか
         J0016.Text = StrConv(J0016.Text, vbNarrow)
-        Ingle = IsNumeric(J0016.Text)
+        Ingle = Decimal.TryParse(J0016.Text, Nothing)
         If Ingle = False Then
             '全角の場合、半角に変換するが、英字で入力された場合、数値に変換できない
             J0016.Text = 0
@@ -95,7 +93,7 @@ Partial Public Class J0804画
         End If
         'STEP2011 入力内容が、半角に変換できるか
         J0017.Text = StrConv(J0017.Text, vbNarrow)
-        Ingle = IsNumeric(J0017.Text)
+        Ingle = Decimal.TryParse(J0017.Text, Nothing)
         If Ingle = False Then
             '全角の場合、半角に変換するが、英字で入力された場合、数値に変換できない
             J0017.Text = 0
@@ -108,7 +106,7 @@ Partial Public Class J0804画
         End If
         'STEP2012 入力内容が、半角に変換できるか
         J0031.Text = StrConv(J0031.Text, vbNarrow)
-        Ingle = IsNumeric(J0031.Text)
+        Ingle = Decimal.TryParse(J0031.Text, Nothing)
         If Ingle = False Then
             '全角の場合、半角に変換するが、英字で入力された場合、数値に変換できない
             J0031.Text = 0
@@ -121,7 +119,7 @@ Partial Public Class J0804画
         End If
         'STEP2013 入力内容が、半角に変換できるか
         J0032.Text = StrConv(J0032.Text, vbNarrow)
-        Ingle = IsNumeric(J0032.Text)
+        Ingle = Decimal.TryParse(J0032.Text, Nothing)
         If Ingle = False Then
             '全角の場合、半角に変換するが、英字で入力された場合、数値に変換できない
             J0032.Text = 0
@@ -134,7 +132,7 @@ Partial Public Class J0804画
         End If
         'STEP2014 入力内容が、半角に変換できるか
         J0035.Text = StrConv(J0035.Text, vbNarrow)
-        Ingle = IsNumeric(J0035.Text)
+        Ingle = Decimal.TryParse(J0035.Text, Nothing)
         If Ingle = False Then
             '全角の場合、半角に変換するが、英字で入力された場合、数値に変換できない
             J0035.Text = 0
@@ -147,7 +145,7 @@ Partial Public Class J0804画
         End If
         'STEP2015 入力内容が、半角に変換できるか
         J0036.Text = StrConv(J0036.Text, vbNarrow)
-        Ingle = IsNumeric(J0036.Text)
+        Ingle = Decimal.TryParse(J0036.Text, Nothing)
         If Ingle = False Then
             '全角の場合、半角に変換するが、英字で入力された場合、数値に変換できない
             J0036.Text = 0
@@ -160,7 +158,7 @@ Partial Public Class J0804画
         End If
         'STEP2016 入力内容が、半角に変換できるか
         J0037.Text = StrConv(J0037.Text, vbNarrow)
-        Ingle = IsNumeric(J0037.Text)
+        Ingle = Decimal.TryParse(J0037.Text, Nothing)
         If Ingle = False Then
             '全角の場合、半角に変換するが、英字で入力された場合、数値に変換できない
             J0037.Text = 0
@@ -173,7 +171,7 @@ Partial Public Class J0804画
         End If
         'STEP2017 入力内容が、半角に変換できるか
         J0051.Text = StrConv(J0051.Text, vbNarrow)
-        Ingle = IsNumeric(J0051.Text)
+        Ingle = Decimal.TryParse(J0051.Text, Nothing)
         If Ingle = False Then
             '全角の場合、半角に変換するが、英字で入力された場合、数値に変換できない
             J0051.Text = 0
@@ -186,7 +184,7 @@ Partial Public Class J0804画
         End If
         'STEP2018 入力内容が、半角に変換できるか
         J0052.Text = StrConv(J0052.Text, vbNarrow)
-        Ingle = IsNumeric(J0052.Text)
+        Ingle = Decimal.TryParse(J0052.Text, Nothing)
         If Ingle = False Then
             '全角の場合、半角に変換するが、英字で入力された場合、数値に変換できない
             J0052.Text = 0
@@ -199,7 +197,7 @@ Partial Public Class J0804画
         End If
         'STEP2051 入力内容が、半角に変換できるか
         J0055.Text = StrConv(J0055.Text, vbNarrow)
-        Ingle = IsNumeric(J0055.Text)
+        Ingle = Decimal.TryParse(J0055.Text, Nothing)
         If Ingle = False Then
             '全角の場合、半角に変換するが、英字で入力された場合、数値に変換できない
             J0055.Text = 0
@@ -212,7 +210,7 @@ Partial Public Class J0804画
         End If
         'STEP2052 入力内容が、半角に変換できるか
         J0056.Text = StrConv(J0056.Text, vbNarrow)
-        Ingle = IsNumeric(J0056.Text)
+        Ingle = Decimal.TryParse(J0056.Text, Nothing)
         If Ingle = False Then
             '全角の場合、半角に変換するが、英字で入力された場合、数値に変換できない
             J0056.Text = 0
@@ -225,7 +223,7 @@ Partial Public Class J0804画
         End If
         'STEP2053 入力内容が、半角に変換できるか
         J0057.Text = StrConv(J0057.Text, vbNarrow)
-        Ingle = IsNumeric(J0057.Text)
+        Ingle = Decimal.TryParse(J0057.Text, Nothing)
         If Ingle = False Then
             '全角の場合、半角に変換するが、英字で入力された場合、数値に変換できない
             J0057.Text = 0
@@ -238,7 +236,7 @@ Partial Public Class J0804画
         End If
         'STEP2071 入力内容が、半角に変換できるか
         J0071.Text = StrConv(J0071.Text, vbNarrow)
-        Ingle = IsNumeric(J0071.Text)
+        Ingle = Decimal.TryParse(J0071.Text, Nothing)
         If Ingle = False Then
             '全角の場合、半角に変換するが、英字で入力された場合、数値に変換できない
             J0071.Text = 0
@@ -251,7 +249,7 @@ Partial Public Class J0804画
         End If
         'STEP2072 入力内容が、半角に変換できるか
         J0072.Text = StrConv(J0072.Text, vbNarrow)
-        Ingle = IsNumeric(J0072.Text)
+        Ingle = Decimal.TryParse(J0072.Text, Nothing)
         If Ingle = False Then
             '全角の場合、半角に変換するが、英字で入力された場合、数値に変換できない
             J0072.Text = 0
@@ -264,7 +262,7 @@ Partial Public Class J0804画
         End If
         'STEP2075 入力内容が、半角に変換できるか
         J0075.Text = StrConv(J0075.Text, vbNarrow)
-        Ingle = IsNumeric(J0075.Text)
+        Ingle = Decimal.TryParse(J0075.Text, Nothing)
         If Ingle = False Then
             '全角の場合、半角に変換するが、英字で入力された場合、数値に変換できない
             J0075.Text = 0
@@ -277,7 +275,7 @@ Partial Public Class J0804画
         End If
         'STEP2076 入力内容が、半角に変換できるか
         J0076.Text = StrConv(J0076.Text, vbNarrow)
-        Ingle = IsNumeric(J0076.Text)
+        Ingle = Decimal.TryParse(J0076.Text, Nothing)
         If Ingle = False Then
             '全角の場合、半角に変換するが、英字で入力された場合、数値に変換できない
             J0076.Text = 0
@@ -290,7 +288,7 @@ Partial Public Class J0804画
         End If
         'STEP2091 入力内容が、半角に変換できるか
         J0091.Text = StrConv(J0091.Text, vbNarrow)
-        Ingle = IsNumeric(J0091.Text)
+        Ingle = Decimal.TryParse(J0091.Text, Nothing)
         If Ingle = False Then
             '全角の場合、半角に変換するが、英字で入力された場合、数値に変換できない
             J0091.Text = 0
@@ -303,7 +301,7 @@ Partial Public Class J0804画
         End If
         'STEP2092 入力内容が、半角に変換できるか
         J0092.Text = StrConv(J0092.Text, vbNarrow)
-        Ingle = IsNumeric(J0092.Text)
+        Ingle = Decimal.TryParse(J0092.Text, Nothing)
         If Ingle = False Then
             '全角の場合、半角に変換するが、英字で入力された場合、数値に変換できない
             J0092.Text = 0
@@ -316,7 +314,7 @@ Partial Public Class J0804画
         End If
         'STEP2095 入力内容が、半角に変換できるか
         J0095.Text = StrConv(J0095.Text, vbNarrow)
-        Ingle = IsNumeric(J0095.Text)
+        Ingle = Decimal.TryParse(J0095.Text, Nothing)
         If Ingle = False Then
             '全角の場合、半角に変換するが、英字で入力された場合、数値に変換できない
             J0095.Text = 0
@@ -329,7 +327,7 @@ Partial Public Class J0804画
         End If
         'STEP2096 入力内容が、半角に変換できるか
         J0096.Text = StrConv(J0096.Text, vbNarrow)
-        Ingle = IsNumeric(J0096.Text)
+        Ingle = Decimal.TryParse(J0096.Text, Nothing)
         If Ingle = False Then
             '全角の場合、半角に変換するが、英字で入力された場合、数値に変換できない
             J0096.Text = 0
@@ -342,7 +340,7 @@ Partial Public Class J0804画
         End If
         'STEP2111 入力内容が、半角に変換できるか
         J0111.Text = StrConv(J0111.Text, vbNarrow)
-        Ingle = IsNumeric(J0111.Text)
+        Ingle = Decimal.TryParse(J0111.Text, Nothing)
         If Ingle = False Then
             '全角の場合、半角に変換するが、英字で入力された場合、数値に変換できない
             J0111.Text = 0
@@ -355,7 +353,7 @@ Partial Public Class J0804画
         End If
         'STEP2112 入力内容が、半角に変換できるか
         J0112.Text = StrConv(J0112.Text, vbNarrow)
-        Ingle = IsNumeric(J0112.Text)
+        Ingle = Decimal.TryParse(J0112.Text, Nothing)
         If Ingle = False Then
             '全角の場合、半角に変換するが、英字で入力された場合、数値に変換できない
             J0112.Text = 0
@@ -368,7 +366,7 @@ Partial Public Class J0804画
         End If
         'STEP2115 入力内容が、半角に変換できるか
         J0115.Text = StrConv(J0115.Text, vbNarrow)
-        Ingle = IsNumeric(J0115.Text)
+        Ingle = Decimal.TryParse(J0115.Text, Nothing)
         If Ingle = False Then
             '全角の場合、半角に変換するが、英字で入力された場合、数値に変換できない
             J0115.Text = 0
@@ -381,7 +379,7 @@ Partial Public Class J0804画
         End If
         'STEP2116 入力内容が、半角に変換できるか
         J0116.Text = StrConv(J0116.Text, vbNarrow)
-        Ingle = IsNumeric(J0116.Text)
+        Ingle = Decimal.TryParse(J0116.Text, Nothing)
         If Ingle = False Then
             '全角の場合、半角に変換するが、英字で入力された場合、数値に変換できない
             J0116.Text = 0
@@ -394,7 +392,7 @@ Partial Public Class J0804画
         End If
         'STEP2131 入力内容が、半角に変換できるか
         J0131.Text = StrConv(J0131.Text, vbNarrow)
-        Ingle = IsNumeric(J0131.Text)
+        Ingle = Decimal.TryParse(J0131.Text, Nothing)
         If Ingle = False Then
             '全角の場合、半角に変換するが、英字で入力された場合、数値に変換できない
             J0131.Text = 0
@@ -407,7 +405,7 @@ Partial Public Class J0804画
         End If
         'STEP2132 入力内容が、半角に変換できるか
         J0132.Text = StrConv(J0132.Text, vbNarrow)
-        Ingle = IsNumeric(J0132.Text)
+        Ingle = Decimal.TryParse(J0132.Text, Nothing)
         If Ingle = False Then
             '全角の場合、半角に変換するが、英字で入力された場合、数値に変換できない
             J0132.Text = 0
@@ -420,7 +418,7 @@ Partial Public Class J0804画
         End If
         'STEP2135 入力内容が、半角に変換できるか
         J0135.Text = StrConv(J0135.Text, vbNarrow)
-        Ingle = IsNumeric(J0135.Text)
+        Ingle = Decimal.TryParse(J0135.Text, Nothing)
         If Ingle = False Then
             '全角の場合、半角に変換するが、英字で入力された場合、数値に変換できない
             J0135.Text = 0
@@ -433,7 +431,7 @@ Partial Public Class J0804画
         End If
         'STEP2136 入力内容が、半角に変換できるか
         J0136.Text = StrConv(J0136.Text, vbNarrow)
-        Ingle = IsNumeric(J0136.Text)
+        Ingle = Decimal.TryParse(J0136.Text, Nothing)
         If Ingle = False Then
             '全角の場合、半角に変換するが、英字で入力された場合、数値に変換できない
             J0136.Text = 0
@@ -446,7 +444,7 @@ Partial Public Class J0804画
         End If
         'STEP2137 入力内容が、半角に変換できるか
         J0137.Text = StrConv(J0137.Text, vbNarrow)
-        Ingle = IsNumeric(J0137.Text)
+        Ingle = Decimal.TryParse(J0137.Text, Nothing)
         If Ingle = False Then
             '全角の場合、半角に変換するが、英字で入力された場合、数値に変換できない
             J0137.Text = 0
@@ -459,7 +457,7 @@ Partial Public Class J0804画
         End If
         'STEP2141 入力内容が、半角に変換できるか
         J0141.Text = StrConv(J0141.Text, vbNarrow)
-        Ingle = IsNumeric(J0141.Text)
+        Ingle = Decimal.TryParse(J0141.Text, Nothing)
         If Ingle = False Then
             '全角の場合、半角に変換するが、英字で入力された場合、数値に変換できない
             J0141.Text = 0
@@ -472,7 +470,7 @@ Partial Public Class J0804画
         End If
         'STEP2142 入力内容が、半角に変換できるか
         J0142.Text = StrConv(J0142.Text, vbNarrow)
-        Ingle = IsNumeric(J0142.Text)
+        Ingle = Decimal.TryParse(J0142.Text, Nothing)
         If Ingle = False Then
             '全角の場合、半角に変換するが、英字で入力された場合、数値に変換できない
             J0142.Text = 0
@@ -485,7 +483,7 @@ Partial Public Class J0804画
         End If
         'STEP2145 入力内容が、半角に変換できるか
         J0145.Text = StrConv(J0145.Text, vbNarrow)
-        Ingle = IsNumeric(J0145.Text)
+        Ingle = Decimal.TryParse(J0145.Text, Nothing)
         If Ingle = False Then
             '全角の場合、半角に変換するが、英字で入力された場合、数値に変換できない
             J0145.Text = 0
@@ -498,7 +496,7 @@ Partial Public Class J0804画
         End If
         'STEP2146 入力内容が、半角に変換できるか
         J0146.Text = StrConv(J0146.Text, vbNarrow)
-        Ingle = IsNumeric(J0146.Text)
+        Ingle = Decimal.TryParse(J0146.Text, Nothing)
         If Ingle = False Then
             '全角の場合、半角に変換するが、英字で入力された場合、数値に変換できない
             J0146.Text = 0
@@ -511,7 +509,7 @@ Partial Public Class J0804画
         End If
         'STEP2147 入力内容が、半角に変換できるか
         J0147.Text = StrConv(J0147.Text, vbNarrow)
-        Ingle = IsNumeric(J0147.Text)
+        Ingle = Decimal.TryParse(J0147.Text, Nothing)
         If Ingle = False Then
             '全角の場合、半角に変換するが、英字で入力された場合、数値に変換できない
             J0147.Text = 0
@@ -524,7 +522,7 @@ Partial Public Class J0804画
         End If
         'STEP2161 入力内容が、半角に変換できるか
         J0161.Text = StrConv(J0161.Text, vbNarrow)
-        Ingle = IsNumeric(J0161.Text)
+        Ingle = Decimal.TryParse(J0161.Text, Nothing)
         If Ingle = False Then
             '全角の場合、半角に変換するが、英字で入力された場合、数値に変換できない
             J0161.Text = 0
@@ -537,7 +535,7 @@ Partial Public Class J0804画
         End If
         'STEP2162 入力内容が、半角に変換できるか
         J0162.Text = StrConv(J0162.Text, vbNarrow)
-        Ingle = IsNumeric(J0162.Text)
+        Ingle = Decimal.TryParse(J0162.Text, Nothing)
         If Ingle = False Then
             '全角の場合、半角に変換するが、英字で入力された場合、数値に変換できない
             J0162.Text = 0
@@ -550,7 +548,7 @@ Partial Public Class J0804画
         End If
         'STEP2165 入力内容が、半角に変換できるか
         J0165.Text = StrConv(J0165.Text, vbNarrow)
-        Ingle = IsNumeric(J0165.Text)
+        Ingle = Decimal.TryParse(J0165.Text, Nothing)
         If Ingle = False Then
             '全角の場合、半角に変換するが、英字で入力された場合、数値に変換できない
             J0165.Text = 0
@@ -563,7 +561,7 @@ Partial Public Class J0804画
         End If
         'STEP2166 入力内容が、半角に変換できるか
         J0166.Text = StrConv(J0166.Text, vbNarrow)
-        Ingle = IsNumeric(J0166.Text)
+        Ingle = Decimal.TryParse(J0166.Text, Nothing)
         If Ingle = False Then
             '全角の場合、半角に変換するが、英字で入力された場合、数値に変換できない
             J0166.Text = 0
@@ -576,7 +574,7 @@ Partial Public Class J0804画
         End If
         'STEP2167 入力内容が、半角に変換できるか
         J0167.Text = StrConv(J0167.Text, vbNarrow)
-        Ingle = IsNumeric(J0167.Text)
+        Ingle = Decimal.TryParse(J0167.Text, Nothing)
         If Ingle = False Then
             '全角の場合、半角に変換するが、英字で入力された場合、数値に変換できない
             J0167.Text = 0
@@ -589,7 +587,7 @@ Partial Public Class J0804画
         End If
         'STEP2171 入力内容が、半角に変換できるか
         J0171.Text = StrConv(J0171.Text, vbNarrow)
-        Ingle = IsNumeric(J0171.Text)
+        Ingle = Decimal.TryParse(J0171.Text, Nothing)
         If Ingle = False Then
             '全角の場合、半角に変換するが、英字で入力された場合、数値に変換できない
             J0171.Text = 0
@@ -602,7 +600,7 @@ Partial Public Class J0804画
         End If
         'STEP2172 入力内容が、半角に変換できるか
         J0172.Text = StrConv(J0172.Text, vbNarrow)
-        Ingle = IsNumeric(J0172.Text)
+        Ingle = Decimal.TryParse(J0172.Text, Nothing)
         If Ingle = False Then
             '全角の場合、半角に変換するが、英字で入力された場合、数値に変換できない
             J0172.Text = 0
@@ -615,7 +613,7 @@ Partial Public Class J0804画
         End If
         'STEP2175 入力内容が、半角に変換できるか
         J0175.Text = StrConv(J0175.Text, vbNarrow)
-        Ingle = IsNumeric(J0175.Text)
+        Ingle = Decimal.TryParse(J0175.Text, Nothing)
         If Ingle = False Then
             '全角の場合、半角に変換するが、英字で入力された場合、数値に変換できない
             J0175.Text = 0
@@ -628,7 +626,7 @@ Partial Public Class J0804画
         End If
         'STEP2176 入力内容が、半角に変換できるか
         J0176.Text = StrConv(J0176.Text, vbNarrow)
-        Ingle = IsNumeric(J0176.Text)
+        Ingle = Decimal.TryParse(J0176.Text, Nothing)
         If Ingle = False Then
             '全角の場合、半角に変換するが、英字で入力された場合、数値に変換できない
             J0176.Text = 0
@@ -641,7 +639,7 @@ Partial Public Class J0804画
         End If
         'STEP2177 入力内容が、半角に変換できるか
         J0177.Text = StrConv(J0177.Text, vbNarrow)
-        Ingle = IsNumeric(J0177.Text)
+        Ingle = Decimal.TryParse(J0177.Text, Nothing)
         If Ingle = False Then
             '全角の場合、半角に変換するが、英字で入力された場合、数値に変換できない
             J0177.Text = 0

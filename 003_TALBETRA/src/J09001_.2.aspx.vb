@@ -700,10 +700,10 @@ Partial Public Class J09001画
         Dim wOBJ As TextBox = Nothing
         Dim wErr As Boolean = False
 
-        ' Full-width digits such as "１２３" become "123" so IsNumeric accepts them.
+        ' Full-width digits such as "１２３" become "123" so Decimal.TryParse accepts them.
         J0081.Text = StrConv(J0081.Text, VbStrConv.Narrow)
 
-        If IsNumeric(J0081.Text) = False Then
+        If Decimal.TryParse(J0081.Text, Nothing) = False Then
             ' Invalid input is replaced by 0 and the box is remembered for focus. The function
             ' then returns False, so nothing is saved.
             J0081.Text = 0

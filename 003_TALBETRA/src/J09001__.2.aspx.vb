@@ -442,7 +442,7 @@ Public Class J09001公画
         J0081.Text = StrConv(J0081.Text, VbStrConv.Narrow)                  '半角変換
         ' An empty or non-numeric entry is replaced by 0 and marked as an error. The first failing
         ' box gets the focus.
-        If Not IsNumeric(J0081.Text) Then
+        If Not Decimal.TryParse(J0081.Text, Nothing) Then
             J0081.Text = 0
             If Not errFlg Then
                 errFlg = True

@@ -147,7 +147,7 @@ Public Class J09003画
         For Each f As String In 入力項目
             Dim t As TextBox = 欄(f)
             t.Text = StrConv(t.Text, VbStrConv.Narrow, 0)
-            If IsNumeric(t.Text) Then
+            If Decimal.TryParse(t.Text, Nothing) Then
                 t.Text = String.Format(書式(f), CDec(t.Text))
             Else
                 t.Text = "0"

@@ -481,12 +481,12 @@ Public Class J112画
 
         Dim box As TextBox = Nothing
 
-        ' Full-width input is narrowed first, so "１，２３４" becomes "1,234", passes IsNumeric and is
+        ' Full-width input is narrowed first, so "１，２３４" becomes "1,234", passes Decimal.TryParse and is
         ' shown again as "1,234".
         J0114.Text = StrConv(J0114.Text, VbStrConv.Narrow, 0)
         ' An invalid box is reset to 0. Only the first failing box in the order J0114, J0184,
         ' J0144, J0524 gets focus.
-        If Not IsNumeric(J0114.Text) Then
+        If Not Decimal.TryParse(J0114.Text, Nothing) Then
             J0114.Text = 0
             If fError = False Then
                 fError = True
@@ -496,7 +496,7 @@ Public Class J112画
             J0114.Text = String.Format("{0:###,###,###,##0}", CDec(J0114.Text))
         End If
         J0184.Text = StrConv(J0184.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0184.Text) Then
+        If Not Decimal.TryParse(J0184.Text, Nothing) Then
             J0184.Text = 0
             If fError = False Then
                 fError = True
@@ -506,7 +506,7 @@ Public Class J112画
             J0184.Text = String.Format("{0:###,###,###,##0}", CDec(J0184.Text))
         End If
         J0144.Text = StrConv(J0144.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0144.Text) Then
+        If Not Decimal.TryParse(J0144.Text, Nothing) Then
             J0144.Text = 0
             If fError = False Then
                 fError = True
@@ -516,7 +516,7 @@ Public Class J112画
             J0144.Text = String.Format("{0:###,###,###,##0}", CDec(J0144.Text))
         End If
         J0524.Text = StrConv(J0524.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0524.Text) Then
+        If Not Decimal.TryParse(J0524.Text, Nothing) Then
             J0524.Text = 0
             If fError = False Then
                 fError = True

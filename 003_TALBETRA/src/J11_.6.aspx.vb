@@ -23,7 +23,7 @@ Partial Public Class J11画
 
         '縦計項目　単項目チェック--------ここから
         J0234.Text = StrConv(J0234.Text, VbStrConv.Narrow, 0) 'データチェック
-        If IsNumeric(J0234.Text) <> True Then
+        If Decimal.TryParse(J0234.Text, Nothing) <> True Then
             ' The bad value is replaced with 0 so the box shows a parseable number after the
             ' alert. The form still refuses to save because abort is set.
             J0234.Text = 0
@@ -39,7 +39,7 @@ Partial Public Class J11画
         End If
 
         J0235.Text = StrConv(J0235.Text, VbStrConv.Narrow, 0) 'データチェック
-        If IsNumeric(J0235.Text) <> True Then
+        If Decimal.TryParse(J0235.Text, Nothing) <> True Then
             J0235.Text = 0
             If Not abort Then
                 abort = True
@@ -50,7 +50,7 @@ Partial Public Class J11画
         End If
 
         J0224.Text = StrConv(J0224.Text, VbStrConv.Narrow, 0) 'データチェック
-        If IsNumeric(J0224.Text) <> True Then
+        If Decimal.TryParse(J0224.Text, Nothing) <> True Then
             J0224.Text = 0
             If Not abort Then
                 abort = True
@@ -61,7 +61,7 @@ Partial Public Class J11画
         End If
 
         J0229.Text = StrConv(J0229.Text, VbStrConv.Narrow, 0) 'データチェック
-        If IsNumeric(J0229.Text) <> True Then
+        If Decimal.TryParse(J0229.Text, Nothing) <> True Then
             J0229.Text = 0
             If Not abort Then
                 abort = True
@@ -72,7 +72,7 @@ Partial Public Class J11画
         End If
 
         J0230.Text = StrConv(J0230.Text, VbStrConv.Narrow, 0) 'データチェック
-        If IsNumeric(J0230.Text) <> True Then
+        If Decimal.TryParse(J0230.Text, Nothing) <> True Then
             J0230.Text = 0
             If Not abort Then
                 abort = True
@@ -83,7 +83,7 @@ Partial Public Class J11画
         End If
 
         J0233.Text = StrConv(J0233.Text, VbStrConv.Narrow, 0) 'データチェック
-        If IsNumeric(J0233.Text) <> True Then
+        If Decimal.TryParse(J0233.Text, Nothing) <> True Then
             J0233.Text = 0
             If Not abort Then
                 abort = True
@@ -94,7 +94,7 @@ Partial Public Class J11画
         End If
 
         J0236.Text = StrConv(J0236.Text, VbStrConv.Narrow, 0) 'データチェック
-        If IsNumeric(J0236.Text) <> True Then
+        If Decimal.TryParse(J0236.Text, Nothing) <> True Then
             J0236.Text = 0
             If Not abort Then
                 abort = True
@@ -105,7 +105,7 @@ Partial Public Class J11画
         End If
 
         J0237.Text = StrConv(J0237.Text, VbStrConv.Narrow, 0) 'データチェック
-        If IsNumeric(J0237.Text) <> True Then
+        If Decimal.TryParse(J0237.Text, Nothing) <> True Then
             J0237.Text = 0
             If Not abort Then
                 abort = True
@@ -116,7 +116,7 @@ Partial Public Class J11画
         End If
 
         J0238.Text = StrConv(J0238.Text, VbStrConv.Narrow, 0) 'データチェック
-        If IsNumeric(J0238.Text) <> True Then
+        If Decimal.TryParse(J0238.Text, Nothing) <> True Then
             J0238.Text = 0
             If Not abort Then
                 abort = True
@@ -128,7 +128,7 @@ Partial Public Class J11画
 
 
         J0807.Text = StrConv(J0807.Text, VbStrConv.Narrow, 0) 'データチェック
-        If IsNumeric(J0807.Text) <> True Then
+        If Decimal.TryParse(J0807.Text, Nothing) <> True Then
             J0807.Text = 0
             If Not abort Then
                 abort = True
@@ -140,7 +140,7 @@ Partial Public Class J11画
 
 
         J0226.Text = StrConv(J0226.Text, VbStrConv.Narrow, 0) 'データチェック
-        If IsNumeric(J0226.Text) <> True Then
+        If Decimal.TryParse(J0226.Text, Nothing) <> True Then
             J0226.Text = 0
             If Not abort Then
                 abort = True
@@ -151,7 +151,7 @@ Partial Public Class J11画
         End If
 
         J0228.Text = StrConv(J0228.Text, VbStrConv.Narrow, 0) 'データチェック
-        If IsNumeric(J0228.Text) <> True Then
+        If Decimal.TryParse(J0228.Text, Nothing) <> True Then
             J0228.Text = 0
             If Not abort Then
                 abort = True
@@ -162,7 +162,7 @@ Partial Public Class J11画
         End If
 
         J0239.Text = StrConv(J0239.Text, VbStrConv.Narrow, 0) 'データチェック
-        If IsNumeric(J0239.Text) <> True Then
+        If Decimal.TryParse(J0239.Text, Nothing) <> True Then
             J0239.Text = 0
             If Not abort Then
                 abort = True
@@ -173,7 +173,7 @@ Partial Public Class J11画
         End If
 
         J0801.Text = StrConv(J0801.Text, VbStrConv.Narrow, 0) 'データチェック
-        If IsNumeric(J0801.Text) <> True Then
+        If Decimal.TryParse(J0801.Text, Nothing) <> True Then
             J0801.Text = 0
             If Not abort Then
                 abort = True
@@ -183,7 +183,7 @@ Partial Public Class J11画
             J0801.Text = String.Format("{0:#,###,##0.00000}", CDec(J0801.Text))
         End If
         J0804.Text = StrConv(J0804.Text, VbStrConv.Narrow, 0) 'データチェック
-        If IsNumeric(J0804.Text) <> True Then
+        If Decimal.TryParse(J0804.Text, Nothing) <> True Then
             J0804.Text = 0
             If Not abort Then
                 abort = True
@@ -194,7 +194,7 @@ Partial Public Class J11画
         End If
 
         J0240.Text = StrConv(J0240.Text, VbStrConv.Narrow, 0) 'データチェック
-        If IsNumeric(J0240.Text) <> True Then
+        If Decimal.TryParse(J0240.Text, Nothing) <> True Then
             J0240.Text = 0
             If Not abort Then
                 abort = True
@@ -205,7 +205,7 @@ Partial Public Class J11画
         End If
 
         J0064.Text = StrConv(J0064.Text, VbStrConv.Narrow, 0) 'データチェック
-        If IsNumeric(J0064.Text) <> True Then
+        If Decimal.TryParse(J0064.Text, Nothing) <> True Then
             J0064.Text = 0
             If Not abort Then
                 abort = True
@@ -218,7 +218,7 @@ Partial Public Class J11画
         End If
 
         J0073.Text = StrConv(J0073.Text, VbStrConv.Narrow, 0) 'データチェック
-        If IsNumeric(J0073.Text) <> True Then
+        If Decimal.TryParse(J0073.Text, Nothing) <> True Then
             J0073.Text = 0
             If Not abort Then
                 abort = True

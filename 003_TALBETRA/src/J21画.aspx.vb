@@ -124,7 +124,7 @@ Public Class J21画
         For Each id As String In 金額.Concat(率)
             Dim t As TextBox = 項目(id)
             t.Text = StrConv(t.Text, VbStrConv.Narrow)
-            If Not IsNumeric(t.Text) Then
+            If Not Decimal.TryParse(t.Text, Nothing) Then
                 t.Text = "0"
                 If errBox Is Nothing Then errBox = t
             ElseIf Array.IndexOf(率, id) < 0 Then

@@ -478,9 +478,9 @@ Public Class JB51画
         Gamen_Check = True
         Dim err_flg As Boolean = False  'エラーフラグ
         Dim err_obj As TextBox = Nothing
-        ' Full-width digits and commas are converted to half-width so that "１２３" passes IsNumeric.
+        ' Full-width digits and commas are converted to half-width so that "１２３" passes Decimal.TryParse.
         JB0012.Text = StrConv(JB0012.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB0012.Text) Then
+        If Not Decimal.TryParse(JB0012.Text, Nothing) Then
             ' A bad entry is replaced by "0" so the totals below can still be parsed and
             ' redisplayed.
             JB0012.Text = 0
@@ -495,7 +495,7 @@ Public Class JB51画
         End If
 
         JB0013.Text = StrConv(JB0013.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB0013.Text) Then
+        If Not Decimal.TryParse(JB0013.Text, Nothing) Then
             JB0013.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0013
         Else
@@ -503,7 +503,7 @@ Public Class JB51画
         End If
 
         JB0015.Text = StrConv(JB0015.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB0015.Text) Then
+        If Not Decimal.TryParse(JB0015.Text, Nothing) Then
             JB0015.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0015
         Else
@@ -511,7 +511,7 @@ Public Class JB51画
         End If
 
         JB0016.Text = StrConv(JB0016.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB0016.Text) Then
+        If Not Decimal.TryParse(JB0016.Text, Nothing) Then
             JB0016.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0016
         Else
@@ -519,7 +519,7 @@ Public Class JB51画
         End If
 
         JB0017.Text = StrConv(JB0017.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB0017.Text) Then
+        If Not Decimal.TryParse(JB0017.Text, Nothing) Then
             JB0017.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0017
         Else
@@ -527,7 +527,7 @@ Public Class JB51画
         End If
 
         JB0018.Text = StrConv(JB0018.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB0018.Text) Then
+        If Not Decimal.TryParse(JB0018.Text, Nothing) Then
             JB0018.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0018
         Else
@@ -535,7 +535,7 @@ Public Class JB51画
         End If
 
         JB0019.Text = StrConv(JB0019.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB0019.Text) Then
+        If Not Decimal.TryParse(JB0019.Text, Nothing) Then
             JB0019.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0019
         Else
@@ -543,7 +543,7 @@ Public Class JB51画
         End If
 
         JB0020.Text = StrConv(JB0020.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB0020.Text) Then
+        If Not Decimal.TryParse(JB0020.Text, Nothing) Then
             JB0020.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0020
         Else
@@ -551,7 +551,7 @@ Public Class JB51画
         End If
 
         JB0022.Text = StrConv(JB0022.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB0022.Text) Then
+        If Not Decimal.TryParse(JB0022.Text, Nothing) Then
             JB0022.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0022
         Else
@@ -559,7 +559,7 @@ Public Class JB51画
         End If
 
         JB0021.Text = StrConv(JB0021.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB0021.Text) Then
+        If Not Decimal.TryParse(JB0021.Text, Nothing) Then
             JB0021.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0021
         Else
@@ -568,7 +568,7 @@ Public Class JB51画
 
 
         JB0052.Text = StrConv(JB0052.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB0052.Text) Then
+        If Not Decimal.TryParse(JB0052.Text, Nothing) Then
             JB0052.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0052
         Else
@@ -576,7 +576,7 @@ Public Class JB51画
         End If
 
         JB0053.Text = StrConv(JB0053.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB0053.Text) Then
+        If Not Decimal.TryParse(JB0053.Text, Nothing) Then
             JB0053.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0053
         Else
@@ -584,7 +584,7 @@ Public Class JB51画
         End If
 
         JB0055.Text = StrConv(JB0055.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB0055.Text) Then
+        If Not Decimal.TryParse(JB0055.Text, Nothing) Then
             JB0055.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0055
         Else
@@ -592,7 +592,7 @@ Public Class JB51画
         End If
 
         JB0056.Text = StrConv(JB0056.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB0056.Text) Then
+        If Not Decimal.TryParse(JB0056.Text, Nothing) Then
             JB0056.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0056
         Else
@@ -600,7 +600,7 @@ Public Class JB51画
         End If
 
         JB0057.Text = StrConv(JB0057.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB0057.Text) Then
+        If Not Decimal.TryParse(JB0057.Text, Nothing) Then
             JB0057.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0057
         Else
@@ -608,7 +608,7 @@ Public Class JB51画
         End If
 
         JB0058.Text = StrConv(JB0058.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB0058.Text) Then
+        If Not Decimal.TryParse(JB0058.Text, Nothing) Then
             JB0058.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0058
         Else
@@ -616,7 +616,7 @@ Public Class JB51画
         End If
 
         JB0059.Text = StrConv(JB0059.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB0059.Text) Then
+        If Not Decimal.TryParse(JB0059.Text, Nothing) Then
             JB0059.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0059
         Else
@@ -624,7 +624,7 @@ Public Class JB51画
         End If
 
         JB0060.Text = StrConv(JB0060.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB0060.Text) Then
+        If Not Decimal.TryParse(JB0060.Text, Nothing) Then
             JB0060.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0060
         Else
@@ -632,7 +632,7 @@ Public Class JB51画
         End If
 
         JB0062.Text = StrConv(JB0062.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB0062.Text) Then
+        If Not Decimal.TryParse(JB0062.Text, Nothing) Then
             JB0062.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0062
         Else
@@ -640,7 +640,7 @@ Public Class JB51画
         End If
 
         JB0063.Text = StrConv(JB0063.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB0063.Text) Then
+        If Not Decimal.TryParse(JB0063.Text, Nothing) Then
             JB0063.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0063
         Else
@@ -648,7 +648,7 @@ Public Class JB51画
         End If
 
         JB0061.Text = StrConv(JB0061.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB0061.Text) Then
+        If Not Decimal.TryParse(JB0061.Text, Nothing) Then
             JB0061.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0061
         Else
@@ -656,7 +656,7 @@ Public Class JB51画
         End If
 
         JB0132.Text = StrConv(JB0132.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB0132.Text) Then
+        If Not Decimal.TryParse(JB0132.Text, Nothing) Then
             JB0132.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0132
         Else
@@ -664,7 +664,7 @@ Public Class JB51画
         End If
 
         JB0133.Text = StrConv(JB0133.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB0133.Text) Then
+        If Not Decimal.TryParse(JB0133.Text, Nothing) Then
             JB0133.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0133
         Else
@@ -672,7 +672,7 @@ Public Class JB51画
         End If
 
         JB0135.Text = StrConv(JB0135.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB0135.Text) Then
+        If Not Decimal.TryParse(JB0135.Text, Nothing) Then
             JB0135.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0135
         Else
@@ -680,7 +680,7 @@ Public Class JB51画
         End If
 
         JB0136.Text = StrConv(JB0136.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB0136.Text) Then
+        If Not Decimal.TryParse(JB0136.Text, Nothing) Then
             JB0136.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0136
         Else
@@ -688,7 +688,7 @@ Public Class JB51画
         End If
 
         JB0137.Text = StrConv(JB0137.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB0137.Text) Then
+        If Not Decimal.TryParse(JB0137.Text, Nothing) Then
             JB0137.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0137
         Else
@@ -696,7 +696,7 @@ Public Class JB51画
         End If
 
         JB0141.Text = StrConv(JB0141.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB0141.Text) Then
+        If Not Decimal.TryParse(JB0141.Text, Nothing) Then
             JB0141.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0141
         Else
@@ -704,7 +704,7 @@ Public Class JB51画
         End If
 
         JB0072.Text = StrConv(JB0072.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB0072.Text) Then
+        If Not Decimal.TryParse(JB0072.Text, Nothing) Then
             JB0072.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0072
         Else
@@ -712,7 +712,7 @@ Public Class JB51画
         End If
 
         JB0073.Text = StrConv(JB0073.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB0073.Text) Then
+        If Not Decimal.TryParse(JB0073.Text, Nothing) Then
             JB0073.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0073
         Else
@@ -720,7 +720,7 @@ Public Class JB51画
         End If
 
         JB0075.Text = StrConv(JB0075.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB0075.Text) Then
+        If Not Decimal.TryParse(JB0075.Text, Nothing) Then
             JB0075.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0075
         Else
@@ -728,7 +728,7 @@ Public Class JB51画
         End If
 
         JB0076.Text = StrConv(JB0076.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB0076.Text) Then
+        If Not Decimal.TryParse(JB0076.Text, Nothing) Then
             JB0076.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0076
         Else
@@ -736,7 +736,7 @@ Public Class JB51画
         End If
 
         JB0077.Text = StrConv(JB0077.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB0077.Text) Then
+        If Not Decimal.TryParse(JB0077.Text, Nothing) Then
             JB0077.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0077
         Else
@@ -744,7 +744,7 @@ Public Class JB51画
         End If
 
         JB0078.Text = StrConv(JB0078.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB0078.Text) Then
+        If Not Decimal.TryParse(JB0078.Text, Nothing) Then
             JB0078.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0078
         Else
@@ -752,7 +752,7 @@ Public Class JB51画
         End If
 
         JB0079.Text = StrConv(JB0079.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB0079.Text) Then
+        If Not Decimal.TryParse(JB0079.Text, Nothing) Then
             JB0079.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0079
         Else
@@ -760,7 +760,7 @@ Public Class JB51画
         End If
 
         JB0080.Text = StrConv(JB0080.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB0080.Text) Then
+        If Not Decimal.TryParse(JB0080.Text, Nothing) Then
             JB0080.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0080
         Else
@@ -768,7 +768,7 @@ Public Class JB51画
         End If
 
         JB0082.Text = StrConv(JB0082.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB0082.Text) Then
+        If Not Decimal.TryParse(JB0082.Text, Nothing) Then
             JB0082.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0082
         Else
@@ -776,7 +776,7 @@ Public Class JB51画
         End If
 
         JB0081.Text = StrConv(JB0081.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB0081.Text) Then
+        If Not Decimal.TryParse(JB0081.Text, Nothing) Then
             JB0081.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0081
         Else
@@ -784,7 +784,7 @@ Public Class JB51画
         End If
 
         JB0112.Text = StrConv(JB0112.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB0112.Text) Then
+        If Not Decimal.TryParse(JB0112.Text, Nothing) Then
             JB0112.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0112
         Else
@@ -792,7 +792,7 @@ Public Class JB51画
         End If
 
         JB0113.Text = StrConv(JB0113.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB0113.Text) Then
+        If Not Decimal.TryParse(JB0113.Text, Nothing) Then
             JB0113.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0113
         Else
@@ -800,7 +800,7 @@ Public Class JB51画
         End If
 
         JB0115.Text = StrConv(JB0115.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB0115.Text) Then
+        If Not Decimal.TryParse(JB0115.Text, Nothing) Then
             JB0115.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0115
         Else
@@ -808,7 +808,7 @@ Public Class JB51画
         End If
 
         JB0116.Text = StrConv(JB0116.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB0116.Text) Then
+        If Not Decimal.TryParse(JB0116.Text, Nothing) Then
             JB0116.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0116
         Else
@@ -816,7 +816,7 @@ Public Class JB51画
         End If
 
         JB0117.Text = StrConv(JB0117.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB0117.Text) Then
+        If Not Decimal.TryParse(JB0117.Text, Nothing) Then
             JB0117.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0117
         Else
@@ -824,7 +824,7 @@ Public Class JB51画
         End If
 
         JB0118.Text = StrConv(JB0118.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB0118.Text) Then
+        If Not Decimal.TryParse(JB0118.Text, Nothing) Then
             JB0118.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0118
         Else
@@ -832,7 +832,7 @@ Public Class JB51画
         End If
 
         JB0119.Text = StrConv(JB0119.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB0119.Text) Then
+        If Not Decimal.TryParse(JB0119.Text, Nothing) Then
             JB0119.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0119
         Else
@@ -840,7 +840,7 @@ Public Class JB51画
         End If
 
         JB0121.Text = StrConv(JB0121.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB0121.Text) Then
+        If Not Decimal.TryParse(JB0121.Text, Nothing) Then
             JB0121.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0121
         Else
@@ -848,7 +848,7 @@ Public Class JB51画
         End If
 
         JB0092.Text = StrConv(JB0092.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB0092.Text) Then
+        If Not Decimal.TryParse(JB0092.Text, Nothing) Then
             JB0092.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0092
         Else
@@ -856,7 +856,7 @@ Public Class JB51画
         End If
 
         JB0093.Text = StrConv(JB0093.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB0093.Text) Then
+        If Not Decimal.TryParse(JB0093.Text, Nothing) Then
             JB0093.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0093
         Else
@@ -864,7 +864,7 @@ Public Class JB51画
         End If
 
         JB0095.Text = StrConv(JB0095.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB0095.Text) Then
+        If Not Decimal.TryParse(JB0095.Text, Nothing) Then
             JB0095.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0095
         Else
@@ -872,7 +872,7 @@ Public Class JB51画
         End If
 
         JB0096.Text = StrConv(JB0096.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB0096.Text) Then
+        If Not Decimal.TryParse(JB0096.Text, Nothing) Then
             JB0096.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0096
         Else
@@ -880,7 +880,7 @@ Public Class JB51画
         End If
 
         JB0097.Text = StrConv(JB0097.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB0097.Text) Then
+        If Not Decimal.TryParse(JB0097.Text, Nothing) Then
             JB0097.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0097
         Else
@@ -888,7 +888,7 @@ Public Class JB51画
         End If
 
         JB0098.Text = StrConv(JB0098.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB0098.Text) Then
+        If Not Decimal.TryParse(JB0098.Text, Nothing) Then
             JB0098.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0098
         Else
@@ -896,7 +896,7 @@ Public Class JB51画
         End If
 
         JB0099.Text = StrConv(JB0099.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB0099.Text) Then
+        If Not Decimal.TryParse(JB0099.Text, Nothing) Then
             JB0099.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0099
         Else
@@ -904,7 +904,7 @@ Public Class JB51画
         End If
 
         JB0101.Text = StrConv(JB0101.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB0101.Text) Then
+        If Not Decimal.TryParse(JB0101.Text, Nothing) Then
             JB0101.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0101
         Else

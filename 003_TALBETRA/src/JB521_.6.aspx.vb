@@ -26,12 +26,12 @@ Partial Public Class JB521画
         Dim EB_ErrorOBJ As System.Web.UI.WebControls.TextBox = Nothing
 
         ' Row JB101x comes first; its boxes feed the row total JB1011 and the column totals in row
-        ' JB128x. The half-width conversion must come before IsNumeric, or full-width digits such
+        ' JB128x. The half-width conversion must come before Decimal.TryParse, or full-width digits such
         ' as "１２３" would fail the check and be replaced by 0.
         JB1012.Text = StrConv(JB1012.Text, VbStrConv.Narrow)    '全角 →半角
         ' An empty box fails this check as well, so a blank entry is reset to "0" and can become
         ' the box that receives focus.
-        If IsNumeric(JB1012.Text) = False Then
+        If Decimal.TryParse(JB1012.Text, Nothing) = False Then
             ' Writing "0" back lets the totals at the end call Decimal.Parse on every box with no
             ' guard. Any box left holding non-numeric text would make those lines throw. The
             ' integer 0 reaches Text as the string "0" through implicit conversion, which needs
@@ -54,7 +54,7 @@ Partial Public Class JB521画
         ' Every box from here on repeats the same steps: convert to half-width, check, reset to
         ' "0" or reformat, and record the first failure.
         JB1013.Text = StrConv(JB1013.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1013.Text) = False Then
+        If Decimal.TryParse(JB1013.Text, Nothing) = False Then
             JB1013.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -64,7 +64,7 @@ Partial Public Class JB521画
             JB1013.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1013.Text))
         End If
         JB1015.Text = StrConv(JB1015.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1015.Text) = False Then
+        If Decimal.TryParse(JB1015.Text, Nothing) = False Then
             JB1015.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -74,7 +74,7 @@ Partial Public Class JB521画
             JB1015.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1015.Text))
         End If
         JB1016.Text = StrConv(JB1016.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1016.Text) = False Then
+        If Decimal.TryParse(JB1016.Text, Nothing) = False Then
             JB1016.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -84,7 +84,7 @@ Partial Public Class JB521画
             JB1016.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1016.Text))
         End If
         JB1017.Text = StrConv(JB1017.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1017.Text) = False Then
+        If Decimal.TryParse(JB1017.Text, Nothing) = False Then
             JB1017.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -94,7 +94,7 @@ Partial Public Class JB521画
             JB1017.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1017.Text))
         End If
         JB1018.Text = StrConv(JB1018.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1018.Text) = False Then
+        If Decimal.TryParse(JB1018.Text, Nothing) = False Then
             JB1018.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -106,7 +106,7 @@ Partial Public Class JB521画
         ' Like every box ending in 9, this box is checked and formatted, but it is left out of its
         ' row total and of the grand total JB1281. It counts only toward JB1289.
         JB1019.Text = StrConv(JB1019.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1019.Text) = False Then
+        If Decimal.TryParse(JB1019.Text, Nothing) = False Then
             JB1019.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -118,7 +118,7 @@ Partial Public Class JB521画
         ' Row JB102x, summed into JB1021. A failure here takes focus only when every box in row
         ' JB101x passed.
         JB1022.Text = StrConv(JB1022.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1022.Text) = False Then
+        If Decimal.TryParse(JB1022.Text, Nothing) = False Then
             JB1022.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -128,7 +128,7 @@ Partial Public Class JB521画
             JB1022.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1022.Text))
         End If
         JB1023.Text = StrConv(JB1023.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1023.Text) = False Then
+        If Decimal.TryParse(JB1023.Text, Nothing) = False Then
             JB1023.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -138,7 +138,7 @@ Partial Public Class JB521画
             JB1023.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1023.Text))
         End If
         JB1025.Text = StrConv(JB1025.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1025.Text) = False Then
+        If Decimal.TryParse(JB1025.Text, Nothing) = False Then
             JB1025.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -148,7 +148,7 @@ Partial Public Class JB521画
             JB1025.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1025.Text))
         End If
         JB1026.Text = StrConv(JB1026.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1026.Text) = False Then
+        If Decimal.TryParse(JB1026.Text, Nothing) = False Then
             JB1026.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -158,7 +158,7 @@ Partial Public Class JB521画
             JB1026.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1026.Text))
         End If
         JB1027.Text = StrConv(JB1027.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1027.Text) = False Then
+        If Decimal.TryParse(JB1027.Text, Nothing) = False Then
             JB1027.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -168,7 +168,7 @@ Partial Public Class JB521画
             JB1027.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1027.Text))
         End If
         JB1028.Text = StrConv(JB1028.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1028.Text) = False Then
+        If Decimal.TryParse(JB1028.Text, Nothing) = False Then
             JB1028.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -179,7 +179,7 @@ Partial Public Class JB521画
         End If
         ' Column 9 box for row JB103x. It counts toward JB1289 only, not toward JB1031.
         JB1029.Text = StrConv(JB1029.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1029.Text) = False Then
+        If Decimal.TryParse(JB1029.Text, Nothing) = False Then
             JB1029.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -190,7 +190,7 @@ Partial Public Class JB521画
         End If
         ' Row JB103x, summed into JB1031.
         JB1032.Text = StrConv(JB1032.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1032.Text) = False Then
+        If Decimal.TryParse(JB1032.Text, Nothing) = False Then
             JB1032.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -200,7 +200,7 @@ Partial Public Class JB521画
             JB1032.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1032.Text))
         End If
         JB1033.Text = StrConv(JB1033.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1033.Text) = False Then
+        If Decimal.TryParse(JB1033.Text, Nothing) = False Then
             JB1033.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -210,7 +210,7 @@ Partial Public Class JB521画
             JB1033.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1033.Text))
         End If
         JB1035.Text = StrConv(JB1035.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1035.Text) = False Then
+        If Decimal.TryParse(JB1035.Text, Nothing) = False Then
             JB1035.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -220,7 +220,7 @@ Partial Public Class JB521画
             JB1035.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1035.Text))
         End If
         JB1036.Text = StrConv(JB1036.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1036.Text) = False Then
+        If Decimal.TryParse(JB1036.Text, Nothing) = False Then
             JB1036.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -230,7 +230,7 @@ Partial Public Class JB521画
             JB1036.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1036.Text))
         End If
         JB1037.Text = StrConv(JB1037.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1037.Text) = False Then
+        If Decimal.TryParse(JB1037.Text, Nothing) = False Then
             JB1037.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -240,7 +240,7 @@ Partial Public Class JB521画
             JB1037.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1037.Text))
         End If
         JB1038.Text = StrConv(JB1038.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1038.Text) = False Then
+        If Decimal.TryParse(JB1038.Text, Nothing) = False Then
             JB1038.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -250,7 +250,7 @@ Partial Public Class JB521画
             JB1038.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1038.Text))
         End If
         JB1039.Text = StrConv(JB1039.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1039.Text) = False Then
+        If Decimal.TryParse(JB1039.Text, Nothing) = False Then
             JB1039.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -261,7 +261,7 @@ Partial Public Class JB521画
         End If
         ' Row JB104x, summed into JB1041.
         JB1042.Text = StrConv(JB1042.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1042.Text) = False Then
+        If Decimal.TryParse(JB1042.Text, Nothing) = False Then
             JB1042.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -271,7 +271,7 @@ Partial Public Class JB521画
             JB1042.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1042.Text))
         End If
         JB1043.Text = StrConv(JB1043.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1043.Text) = False Then
+        If Decimal.TryParse(JB1043.Text, Nothing) = False Then
             JB1043.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -281,7 +281,7 @@ Partial Public Class JB521画
             JB1043.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1043.Text))
         End If
         JB1045.Text = StrConv(JB1045.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1045.Text) = False Then
+        If Decimal.TryParse(JB1045.Text, Nothing) = False Then
             JB1045.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -291,7 +291,7 @@ Partial Public Class JB521画
             JB1045.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1045.Text))
         End If
         JB1046.Text = StrConv(JB1046.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1046.Text) = False Then
+        If Decimal.TryParse(JB1046.Text, Nothing) = False Then
             JB1046.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -301,7 +301,7 @@ Partial Public Class JB521画
             JB1046.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1046.Text))
         End If
         JB1047.Text = StrConv(JB1047.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1047.Text) = False Then
+        If Decimal.TryParse(JB1047.Text, Nothing) = False Then
             JB1047.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -311,7 +311,7 @@ Partial Public Class JB521画
             JB1047.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1047.Text))
         End If
         JB1048.Text = StrConv(JB1048.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1048.Text) = False Then
+        If Decimal.TryParse(JB1048.Text, Nothing) = False Then
             JB1048.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -321,7 +321,7 @@ Partial Public Class JB521画
             JB1048.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1048.Text))
         End If
         JB1049.Text = StrConv(JB1049.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1049.Text) = False Then
+        If Decimal.TryParse(JB1049.Text, Nothing) = False Then
             JB1049.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -332,7 +332,7 @@ Partial Public Class JB521画
         End If
         ' Row JB105x, summed into JB1051.
         JB1052.Text = StrConv(JB1052.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1052.Text) = False Then
+        If Decimal.TryParse(JB1052.Text, Nothing) = False Then
             JB1052.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -342,7 +342,7 @@ Partial Public Class JB521画
             JB1052.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1052.Text))
         End If
         JB1053.Text = StrConv(JB1053.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1053.Text) = False Then
+        If Decimal.TryParse(JB1053.Text, Nothing) = False Then
             JB1053.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -352,7 +352,7 @@ Partial Public Class JB521画
             JB1053.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1053.Text))
         End If
         JB1055.Text = StrConv(JB1055.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1055.Text) = False Then
+        If Decimal.TryParse(JB1055.Text, Nothing) = False Then
             JB1055.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -362,7 +362,7 @@ Partial Public Class JB521画
             JB1055.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1055.Text))
         End If
         JB1056.Text = StrConv(JB1056.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1056.Text) = False Then
+        If Decimal.TryParse(JB1056.Text, Nothing) = False Then
             JB1056.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -372,7 +372,7 @@ Partial Public Class JB521画
             JB1056.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1056.Text))
         End If
         JB1057.Text = StrConv(JB1057.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1057.Text) = False Then
+        If Decimal.TryParse(JB1057.Text, Nothing) = False Then
             JB1057.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -382,7 +382,7 @@ Partial Public Class JB521画
             JB1057.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1057.Text))
         End If
         JB1058.Text = StrConv(JB1058.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1058.Text) = False Then
+        If Decimal.TryParse(JB1058.Text, Nothing) = False Then
             JB1058.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -392,7 +392,7 @@ Partial Public Class JB521画
             JB1058.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1058.Text))
         End If
         JB1059.Text = StrConv(JB1059.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1059.Text) = False Then
+        If Decimal.TryParse(JB1059.Text, Nothing) = False Then
             JB1059.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -403,7 +403,7 @@ Partial Public Class JB521画
         End If
         ' Row JB106x, summed into JB1061.
         JB1062.Text = StrConv(JB1062.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1062.Text) = False Then
+        If Decimal.TryParse(JB1062.Text, Nothing) = False Then
             JB1062.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -413,7 +413,7 @@ Partial Public Class JB521画
             JB1062.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1062.Text))
         End If
         JB1063.Text = StrConv(JB1063.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1063.Text) = False Then
+        If Decimal.TryParse(JB1063.Text, Nothing) = False Then
             JB1063.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -423,7 +423,7 @@ Partial Public Class JB521画
             JB1063.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1063.Text))
         End If
         JB1065.Text = StrConv(JB1065.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1065.Text) = False Then
+        If Decimal.TryParse(JB1065.Text, Nothing) = False Then
             JB1065.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -433,7 +433,7 @@ Partial Public Class JB521画
             JB1065.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1065.Text))
         End If
         JB1066.Text = StrConv(JB1066.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1066.Text) = False Then
+        If Decimal.TryParse(JB1066.Text, Nothing) = False Then
             JB1066.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -443,7 +443,7 @@ Partial Public Class JB521画
             JB1066.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1066.Text))
         End If
         JB1067.Text = StrConv(JB1067.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1067.Text) = False Then
+        If Decimal.TryParse(JB1067.Text, Nothing) = False Then
             JB1067.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -453,7 +453,7 @@ Partial Public Class JB521画
             JB1067.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1067.Text))
         End If
         JB1068.Text = StrConv(JB1068.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1068.Text) = False Then
+        If Decimal.TryParse(JB1068.Text, Nothing) = False Then
             JB1068.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -463,7 +463,7 @@ Partial Public Class JB521画
             JB1068.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1068.Text))
         End If
         JB1069.Text = StrConv(JB1069.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1069.Text) = False Then
+        If Decimal.TryParse(JB1069.Text, Nothing) = False Then
             JB1069.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -474,7 +474,7 @@ Partial Public Class JB521画
         End If
         ' Row JB107x, summed into JB1071.
         JB1072.Text = StrConv(JB1072.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1072.Text) = False Then
+        If Decimal.TryParse(JB1072.Text, Nothing) = False Then
             JB1072.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -484,7 +484,7 @@ Partial Public Class JB521画
             JB1072.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1072.Text))
         End If
         JB1073.Text = StrConv(JB1073.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1073.Text) = False Then
+        If Decimal.TryParse(JB1073.Text, Nothing) = False Then
             JB1073.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -494,7 +494,7 @@ Partial Public Class JB521画
             JB1073.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1073.Text))
         End If
         JB1075.Text = StrConv(JB1075.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1075.Text) = False Then
+        If Decimal.TryParse(JB1075.Text, Nothing) = False Then
             JB1075.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -504,7 +504,7 @@ Partial Public Class JB521画
             JB1075.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1075.Text))
         End If
         JB1076.Text = StrConv(JB1076.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1076.Text) = False Then
+        If Decimal.TryParse(JB1076.Text, Nothing) = False Then
             JB1076.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -514,7 +514,7 @@ Partial Public Class JB521画
             JB1076.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1076.Text))
         End If
         JB1077.Text = StrConv(JB1077.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1077.Text) = False Then
+        If Decimal.TryParse(JB1077.Text, Nothing) = False Then
             JB1077.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -524,7 +524,7 @@ Partial Public Class JB521画
             JB1077.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1077.Text))
         End If
         JB1078.Text = StrConv(JB1078.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1078.Text) = False Then
+        If Decimal.TryParse(JB1078.Text, Nothing) = False Then
             JB1078.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -534,7 +534,7 @@ Partial Public Class JB521画
             JB1078.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1078.Text))
         End If
         JB1079.Text = StrConv(JB1079.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1079.Text) = False Then
+        If Decimal.TryParse(JB1079.Text, Nothing) = False Then
             JB1079.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -545,7 +545,7 @@ Partial Public Class JB521画
         End If
         ' Row JB108x, summed into JB1081.
         JB1082.Text = StrConv(JB1082.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1082.Text) = False Then
+        If Decimal.TryParse(JB1082.Text, Nothing) = False Then
             JB1082.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -555,7 +555,7 @@ Partial Public Class JB521画
             JB1082.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1082.Text))
         End If
         JB1083.Text = StrConv(JB1083.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1083.Text) = False Then
+        If Decimal.TryParse(JB1083.Text, Nothing) = False Then
             JB1083.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -565,7 +565,7 @@ Partial Public Class JB521画
             JB1083.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1083.Text))
         End If
         JB1085.Text = StrConv(JB1085.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1085.Text) = False Then
+        If Decimal.TryParse(JB1085.Text, Nothing) = False Then
             JB1085.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -575,7 +575,7 @@ Partial Public Class JB521画
             JB1085.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1085.Text))
         End If
         JB1086.Text = StrConv(JB1086.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1086.Text) = False Then
+        If Decimal.TryParse(JB1086.Text, Nothing) = False Then
             JB1086.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -585,7 +585,7 @@ Partial Public Class JB521画
             JB1086.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1086.Text))
         End If
         JB1087.Text = StrConv(JB1087.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1087.Text) = False Then
+        If Decimal.TryParse(JB1087.Text, Nothing) = False Then
             JB1087.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -595,7 +595,7 @@ Partial Public Class JB521画
             JB1087.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1087.Text))
         End If
         JB1088.Text = StrConv(JB1088.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1088.Text) = False Then
+        If Decimal.TryParse(JB1088.Text, Nothing) = False Then
             JB1088.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -605,7 +605,7 @@ Partial Public Class JB521画
             JB1088.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1088.Text))
         End If
         JB1089.Text = StrConv(JB1089.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1089.Text) = False Then
+        If Decimal.TryParse(JB1089.Text, Nothing) = False Then
             JB1089.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -616,7 +616,7 @@ Partial Public Class JB521画
         End If
         ' Row JB109x, summed into JB1091.
         JB1092.Text = StrConv(JB1092.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1092.Text) = False Then
+        If Decimal.TryParse(JB1092.Text, Nothing) = False Then
             JB1092.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -626,7 +626,7 @@ Partial Public Class JB521画
             JB1092.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1092.Text))
         End If
         JB1093.Text = StrConv(JB1093.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1093.Text) = False Then
+        If Decimal.TryParse(JB1093.Text, Nothing) = False Then
             JB1093.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -636,7 +636,7 @@ Partial Public Class JB521画
             JB1093.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1093.Text))
         End If
         JB1095.Text = StrConv(JB1095.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1095.Text) = False Then
+        If Decimal.TryParse(JB1095.Text, Nothing) = False Then
             JB1095.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -646,7 +646,7 @@ Partial Public Class JB521画
             JB1095.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1095.Text))
         End If
         JB1096.Text = StrConv(JB1096.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1096.Text) = False Then
+        If Decimal.TryParse(JB1096.Text, Nothing) = False Then
             JB1096.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -656,7 +656,7 @@ Partial Public Class JB521画
             JB1096.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1096.Text))
         End If
         JB1097.Text = StrConv(JB1097.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1097.Text) = False Then
+        If Decimal.TryParse(JB1097.Text, Nothing) = False Then
             JB1097.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -666,7 +666,7 @@ Partial Public Class JB521画
             JB1097.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1097.Text))
         End If
         JB1098.Text = StrConv(JB1098.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1098.Text) = False Then
+        If Decimal.TryParse(JB1098.Text, Nothing) = False Then
             JB1098.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -676,7 +676,7 @@ Partial Public Class JB521画
             JB1098.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1098.Text))
         End If
         JB1099.Text = StrConv(JB1099.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1099.Text) = False Then
+        If Decimal.TryParse(JB1099.Text, Nothing) = False Then
             JB1099.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -687,7 +687,7 @@ Partial Public Class JB521画
         End If
         ' Row JB110x, summed into JB1101.
         JB1102.Text = StrConv(JB1102.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1102.Text) = False Then
+        If Decimal.TryParse(JB1102.Text, Nothing) = False Then
             JB1102.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -697,7 +697,7 @@ Partial Public Class JB521画
             JB1102.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1102.Text))
         End If
         JB1103.Text = StrConv(JB1103.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1103.Text) = False Then
+        If Decimal.TryParse(JB1103.Text, Nothing) = False Then
             JB1103.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -707,7 +707,7 @@ Partial Public Class JB521画
             JB1103.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1103.Text))
         End If
         JB1105.Text = StrConv(JB1105.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1105.Text) = False Then
+        If Decimal.TryParse(JB1105.Text, Nothing) = False Then
             JB1105.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -717,7 +717,7 @@ Partial Public Class JB521画
             JB1105.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1105.Text))
         End If
         JB1106.Text = StrConv(JB1106.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1106.Text) = False Then
+        If Decimal.TryParse(JB1106.Text, Nothing) = False Then
             JB1106.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -727,7 +727,7 @@ Partial Public Class JB521画
             JB1106.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1106.Text))
         End If
         JB1107.Text = StrConv(JB1107.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1107.Text) = False Then
+        If Decimal.TryParse(JB1107.Text, Nothing) = False Then
             JB1107.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -737,7 +737,7 @@ Partial Public Class JB521画
             JB1107.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1107.Text))
         End If
         JB1108.Text = StrConv(JB1108.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1108.Text) = False Then
+        If Decimal.TryParse(JB1108.Text, Nothing) = False Then
             JB1108.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -747,7 +747,7 @@ Partial Public Class JB521画
             JB1108.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1108.Text))
         End If
         JB1109.Text = StrConv(JB1109.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1109.Text) = False Then
+        If Decimal.TryParse(JB1109.Text, Nothing) = False Then
             JB1109.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -758,7 +758,7 @@ Partial Public Class JB521画
         End If
         ' Row JB111x, summed into JB1111.
         JB1112.Text = StrConv(JB1112.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1112.Text) = False Then
+        If Decimal.TryParse(JB1112.Text, Nothing) = False Then
             JB1112.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -768,7 +768,7 @@ Partial Public Class JB521画
             JB1112.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1112.Text))
         End If
         JB1113.Text = StrConv(JB1113.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1113.Text) = False Then
+        If Decimal.TryParse(JB1113.Text, Nothing) = False Then
             JB1113.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -778,7 +778,7 @@ Partial Public Class JB521画
             JB1113.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1113.Text))
         End If
         JB1115.Text = StrConv(JB1115.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1115.Text) = False Then
+        If Decimal.TryParse(JB1115.Text, Nothing) = False Then
             JB1115.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -788,7 +788,7 @@ Partial Public Class JB521画
             JB1115.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1115.Text))
         End If
         JB1116.Text = StrConv(JB1116.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1116.Text) = False Then
+        If Decimal.TryParse(JB1116.Text, Nothing) = False Then
             JB1116.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -798,7 +798,7 @@ Partial Public Class JB521画
             JB1116.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1116.Text))
         End If
         JB1117.Text = StrConv(JB1117.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1117.Text) = False Then
+        If Decimal.TryParse(JB1117.Text, Nothing) = False Then
             JB1117.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -808,7 +808,7 @@ Partial Public Class JB521画
             JB1117.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1117.Text))
         End If
         JB1118.Text = StrConv(JB1118.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1118.Text) = False Then
+        If Decimal.TryParse(JB1118.Text, Nothing) = False Then
             JB1118.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -818,7 +818,7 @@ Partial Public Class JB521画
             JB1118.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1118.Text))
         End If
         JB1119.Text = StrConv(JB1119.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1119.Text) = False Then
+        If Decimal.TryParse(JB1119.Text, Nothing) = False Then
             JB1119.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -829,7 +829,7 @@ Partial Public Class JB521画
         End If
         ' Row JB112x, summed into JB1121.
         JB1122.Text = StrConv(JB1122.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1122.Text) = False Then
+        If Decimal.TryParse(JB1122.Text, Nothing) = False Then
             JB1122.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -839,7 +839,7 @@ Partial Public Class JB521画
             JB1122.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1122.Text))
         End If
         JB1123.Text = StrConv(JB1123.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1123.Text) = False Then
+        If Decimal.TryParse(JB1123.Text, Nothing) = False Then
             JB1123.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -849,7 +849,7 @@ Partial Public Class JB521画
             JB1123.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1123.Text))
         End If
         JB1125.Text = StrConv(JB1125.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1125.Text) = False Then
+        If Decimal.TryParse(JB1125.Text, Nothing) = False Then
             JB1125.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -859,7 +859,7 @@ Partial Public Class JB521画
             JB1125.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1125.Text))
         End If
         JB1126.Text = StrConv(JB1126.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1126.Text) = False Then
+        If Decimal.TryParse(JB1126.Text, Nothing) = False Then
             JB1126.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -869,7 +869,7 @@ Partial Public Class JB521画
             JB1126.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1126.Text))
         End If
         JB1127.Text = StrConv(JB1127.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1127.Text) = False Then
+        If Decimal.TryParse(JB1127.Text, Nothing) = False Then
             JB1127.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -879,7 +879,7 @@ Partial Public Class JB521画
             JB1127.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1127.Text))
         End If
         JB1128.Text = StrConv(JB1128.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1128.Text) = False Then
+        If Decimal.TryParse(JB1128.Text, Nothing) = False Then
             JB1128.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -889,7 +889,7 @@ Partial Public Class JB521画
             JB1128.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1128.Text))
         End If
         JB1129.Text = StrConv(JB1129.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1129.Text) = False Then
+        If Decimal.TryParse(JB1129.Text, Nothing) = False Then
             JB1129.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -900,7 +900,7 @@ Partial Public Class JB521画
         End If
         ' Row JB113x, summed into JB1131.
         JB1132.Text = StrConv(JB1132.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1132.Text) = False Then
+        If Decimal.TryParse(JB1132.Text, Nothing) = False Then
             JB1132.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -910,7 +910,7 @@ Partial Public Class JB521画
             JB1132.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1132.Text))
         End If
         JB1133.Text = StrConv(JB1133.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1133.Text) = False Then
+        If Decimal.TryParse(JB1133.Text, Nothing) = False Then
             JB1133.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -920,7 +920,7 @@ Partial Public Class JB521画
             JB1133.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1133.Text))
         End If
         JB1135.Text = StrConv(JB1135.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1135.Text) = False Then
+        If Decimal.TryParse(JB1135.Text, Nothing) = False Then
             JB1135.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -930,7 +930,7 @@ Partial Public Class JB521画
             JB1135.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1135.Text))
         End If
         JB1136.Text = StrConv(JB1136.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1136.Text) = False Then
+        If Decimal.TryParse(JB1136.Text, Nothing) = False Then
             JB1136.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -940,7 +940,7 @@ Partial Public Class JB521画
             JB1136.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1136.Text))
         End If
         JB1137.Text = StrConv(JB1137.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1137.Text) = False Then
+        If Decimal.TryParse(JB1137.Text, Nothing) = False Then
             JB1137.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -950,7 +950,7 @@ Partial Public Class JB521画
             JB1137.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1137.Text))
         End If
         JB1138.Text = StrConv(JB1138.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1138.Text) = False Then
+        If Decimal.TryParse(JB1138.Text, Nothing) = False Then
             JB1138.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -960,7 +960,7 @@ Partial Public Class JB521画
             JB1138.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1138.Text))
         End If
         JB1139.Text = StrConv(JB1139.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1139.Text) = False Then
+        If Decimal.TryParse(JB1139.Text, Nothing) = False Then
             JB1139.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -971,7 +971,7 @@ Partial Public Class JB521画
         End If
         ' Row JB114x, summed into JB1141.
         JB1142.Text = StrConv(JB1142.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1142.Text) = False Then
+        If Decimal.TryParse(JB1142.Text, Nothing) = False Then
             JB1142.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -981,7 +981,7 @@ Partial Public Class JB521画
             JB1142.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1142.Text))
         End If
         JB1143.Text = StrConv(JB1143.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1143.Text) = False Then
+        If Decimal.TryParse(JB1143.Text, Nothing) = False Then
             JB1143.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -991,7 +991,7 @@ Partial Public Class JB521画
             JB1143.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1143.Text))
         End If
         JB1145.Text = StrConv(JB1145.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1145.Text) = False Then
+        If Decimal.TryParse(JB1145.Text, Nothing) = False Then
             JB1145.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -1001,7 +1001,7 @@ Partial Public Class JB521画
             JB1145.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1145.Text))
         End If
         JB1146.Text = StrConv(JB1146.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1146.Text) = False Then
+        If Decimal.TryParse(JB1146.Text, Nothing) = False Then
             JB1146.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -1011,7 +1011,7 @@ Partial Public Class JB521画
             JB1146.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1146.Text))
         End If
         JB1147.Text = StrConv(JB1147.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1147.Text) = False Then
+        If Decimal.TryParse(JB1147.Text, Nothing) = False Then
             JB1147.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -1021,7 +1021,7 @@ Partial Public Class JB521画
             JB1147.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1147.Text))
         End If
         JB1148.Text = StrConv(JB1148.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1148.Text) = False Then
+        If Decimal.TryParse(JB1148.Text, Nothing) = False Then
             JB1148.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -1031,7 +1031,7 @@ Partial Public Class JB521画
             JB1148.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1148.Text))
         End If
         JB1149.Text = StrConv(JB1149.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1149.Text) = False Then
+        If Decimal.TryParse(JB1149.Text, Nothing) = False Then
             JB1149.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -1042,7 +1042,7 @@ Partial Public Class JB521画
         End If
         ' Row JB115x, summed into JB1151.
         JB1152.Text = StrConv(JB1152.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1152.Text) = False Then
+        If Decimal.TryParse(JB1152.Text, Nothing) = False Then
             JB1152.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -1052,7 +1052,7 @@ Partial Public Class JB521画
             JB1152.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1152.Text))
         End If
         JB1153.Text = StrConv(JB1153.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1153.Text) = False Then
+        If Decimal.TryParse(JB1153.Text, Nothing) = False Then
             JB1153.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -1062,7 +1062,7 @@ Partial Public Class JB521画
             JB1153.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1153.Text))
         End If
         JB1155.Text = StrConv(JB1155.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1155.Text) = False Then
+        If Decimal.TryParse(JB1155.Text, Nothing) = False Then
             JB1155.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -1072,7 +1072,7 @@ Partial Public Class JB521画
             JB1155.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1155.Text))
         End If
         JB1156.Text = StrConv(JB1156.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1156.Text) = False Then
+        If Decimal.TryParse(JB1156.Text, Nothing) = False Then
             JB1156.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -1082,7 +1082,7 @@ Partial Public Class JB521画
             JB1156.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1156.Text))
         End If
         JB1157.Text = StrConv(JB1157.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1157.Text) = False Then
+        If Decimal.TryParse(JB1157.Text, Nothing) = False Then
             JB1157.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -1092,7 +1092,7 @@ Partial Public Class JB521画
             JB1157.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1157.Text))
         End If
         JB1158.Text = StrConv(JB1158.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1158.Text) = False Then
+        If Decimal.TryParse(JB1158.Text, Nothing) = False Then
             JB1158.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -1102,7 +1102,7 @@ Partial Public Class JB521画
             JB1158.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1158.Text))
         End If
         JB1159.Text = StrConv(JB1159.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1159.Text) = False Then
+        If Decimal.TryParse(JB1159.Text, Nothing) = False Then
             JB1159.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -1113,7 +1113,7 @@ Partial Public Class JB521画
         End If
         ' Row JB116x, summed into JB1161.
         JB1162.Text = StrConv(JB1162.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1162.Text) = False Then
+        If Decimal.TryParse(JB1162.Text, Nothing) = False Then
             JB1162.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -1123,7 +1123,7 @@ Partial Public Class JB521画
             JB1162.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1162.Text))
         End If
         JB1163.Text = StrConv(JB1163.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1163.Text) = False Then
+        If Decimal.TryParse(JB1163.Text, Nothing) = False Then
             JB1163.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -1133,7 +1133,7 @@ Partial Public Class JB521画
             JB1163.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1163.Text))
         End If
         JB1165.Text = StrConv(JB1165.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1165.Text) = False Then
+        If Decimal.TryParse(JB1165.Text, Nothing) = False Then
             JB1165.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -1143,7 +1143,7 @@ Partial Public Class JB521画
             JB1165.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1165.Text))
         End If
         JB1166.Text = StrConv(JB1166.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1166.Text) = False Then
+        If Decimal.TryParse(JB1166.Text, Nothing) = False Then
             JB1166.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -1153,7 +1153,7 @@ Partial Public Class JB521画
             JB1166.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1166.Text))
         End If
         JB1167.Text = StrConv(JB1167.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1167.Text) = False Then
+        If Decimal.TryParse(JB1167.Text, Nothing) = False Then
             JB1167.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -1163,7 +1163,7 @@ Partial Public Class JB521画
             JB1167.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1167.Text))
         End If
         JB1168.Text = StrConv(JB1168.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1168.Text) = False Then
+        If Decimal.TryParse(JB1168.Text, Nothing) = False Then
             JB1168.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -1173,7 +1173,7 @@ Partial Public Class JB521画
             JB1168.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1168.Text))
         End If
         JB1169.Text = StrConv(JB1169.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1169.Text) = False Then
+        If Decimal.TryParse(JB1169.Text, Nothing) = False Then
             JB1169.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -1185,7 +1185,7 @@ Partial Public Class JB521画
         ' Row JB117x is the last row, summed into JB1171. A failure here takes focus only when
         ' every earlier box passed.
         JB1172.Text = StrConv(JB1172.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1172.Text) = False Then
+        If Decimal.TryParse(JB1172.Text, Nothing) = False Then
             JB1172.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -1195,7 +1195,7 @@ Partial Public Class JB521画
             JB1172.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1172.Text))
         End If
         JB1173.Text = StrConv(JB1173.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1173.Text) = False Then
+        If Decimal.TryParse(JB1173.Text, Nothing) = False Then
             JB1173.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -1205,7 +1205,7 @@ Partial Public Class JB521画
             JB1173.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1173.Text))
         End If
         JB1175.Text = StrConv(JB1175.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1175.Text) = False Then
+        If Decimal.TryParse(JB1175.Text, Nothing) = False Then
             JB1175.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -1215,7 +1215,7 @@ Partial Public Class JB521画
             JB1175.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1175.Text))
         End If
         JB1176.Text = StrConv(JB1176.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1176.Text) = False Then
+        If Decimal.TryParse(JB1176.Text, Nothing) = False Then
             JB1176.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -1225,7 +1225,7 @@ Partial Public Class JB521画
             JB1176.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1176.Text))
         End If
         JB1177.Text = StrConv(JB1177.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1177.Text) = False Then
+        If Decimal.TryParse(JB1177.Text, Nothing) = False Then
             JB1177.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -1235,7 +1235,7 @@ Partial Public Class JB521画
             JB1177.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1177.Text))
         End If
         JB1178.Text = StrConv(JB1178.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1178.Text) = False Then
+        If Decimal.TryParse(JB1178.Text, Nothing) = False Then
             JB1178.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True
@@ -1247,7 +1247,7 @@ Partial Public Class JB521画
         ' This is the last checked box. From here on, every entry box holds either "0" or a number
         ' formatted by this method, and the Decimal.Parse calls below depend on that.
         JB1179.Text = StrConv(JB1179.Text, VbStrConv.Narrow)    '全角 →半角
-        If IsNumeric(JB1179.Text) = False Then
+        If Decimal.TryParse(JB1179.Text, Nothing) = False Then
             JB1179.Text = 0         '項目
             If EB_Error = False Then
                 EB_Error = True

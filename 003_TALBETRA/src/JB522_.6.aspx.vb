@@ -22,9 +22,9 @@ Partial Public Class JB522画
         ' and passes instead of being reset.
         JB1012.Text = StrConv(JB1012.Text, VbStrConv.Narrow, 0)
 
-        ' An empty cell fails this test too, because IsNumeric of "" is False. A blank entry is
+        ' An empty cell fails this test too, because Decimal.TryParse of "" is False. A blank entry is
         ' reset to 0 and raises the warning like any other non-numeric text.
-        If IsNumeric(JB1012.Text) = False Then
+        If Decimal.TryParse(JB1012.Text, Nothing) = False Then
             ' Writing 0 back, instead of leaving the text, lets the totals below call
             ' Decimal.Parse on every cell without a guard. The integer becomes the text "0" by
             ' implicit conversion.
@@ -46,7 +46,7 @@ Partial Public Class JB522画
         End If
         JB1013.Text = StrConv(JB1013.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1013.Text) = False Then
+        If Decimal.TryParse(JB1013.Text, Nothing) = False Then
             JB1013.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -57,7 +57,7 @@ Partial Public Class JB522画
         End If
         JB1015.Text = StrConv(JB1015.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1015.Text) = False Then
+        If Decimal.TryParse(JB1015.Text, Nothing) = False Then
             JB1015.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -68,7 +68,7 @@ Partial Public Class JB522画
         End If
         JB1016.Text = StrConv(JB1016.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1016.Text) = False Then
+        If Decimal.TryParse(JB1016.Text, Nothing) = False Then
             JB1016.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -79,7 +79,7 @@ Partial Public Class JB522画
         End If
         JB1017.Text = StrConv(JB1017.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1017.Text) = False Then
+        If Decimal.TryParse(JB1017.Text, Nothing) = False Then
             JB1017.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -90,7 +90,7 @@ Partial Public Class JB522画
         End If
         JB1018.Text = StrConv(JB1018.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1018.Text) = False Then
+        If Decimal.TryParse(JB1018.Text, Nothing) = False Then
             JB1018.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -103,7 +103,7 @@ Partial Public Class JB522画
         ' both are invalid, 1020 gets the focus.
         JB1020.Text = StrConv(JB1020.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1020.Text) = False Then
+        If Decimal.TryParse(JB1020.Text, Nothing) = False Then
             JB1020.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -116,7 +116,7 @@ Partial Public Class JB522画
         ' they are left out of their row's total. They feed only the column total JB1289.
         JB1019.Text = StrConv(JB1019.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1019.Text) = False Then
+        If Decimal.TryParse(JB1019.Text, Nothing) = False Then
             JB1019.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -129,7 +129,7 @@ Partial Public Class JB522画
         ' before xx9 each time.
         JB1022.Text = StrConv(JB1022.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1022.Text) = False Then
+        If Decimal.TryParse(JB1022.Text, Nothing) = False Then
             JB1022.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -140,7 +140,7 @@ Partial Public Class JB522画
         End If
         JB1023.Text = StrConv(JB1023.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1023.Text) = False Then
+        If Decimal.TryParse(JB1023.Text, Nothing) = False Then
             JB1023.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -151,7 +151,7 @@ Partial Public Class JB522画
         End If
         JB1025.Text = StrConv(JB1025.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1025.Text) = False Then
+        If Decimal.TryParse(JB1025.Text, Nothing) = False Then
             JB1025.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -162,7 +162,7 @@ Partial Public Class JB522画
         End If
         JB1026.Text = StrConv(JB1026.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1026.Text) = False Then
+        If Decimal.TryParse(JB1026.Text, Nothing) = False Then
             JB1026.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -173,7 +173,7 @@ Partial Public Class JB522画
         End If
         JB1027.Text = StrConv(JB1027.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1027.Text) = False Then
+        If Decimal.TryParse(JB1027.Text, Nothing) = False Then
             JB1027.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -184,7 +184,7 @@ Partial Public Class JB522画
         End If
         JB1028.Text = StrConv(JB1028.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1028.Text) = False Then
+        If Decimal.TryParse(JB1028.Text, Nothing) = False Then
             JB1028.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -195,7 +195,7 @@ Partial Public Class JB522画
         End If
         JB1030.Text = StrConv(JB1030.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1030.Text) = False Then
+        If Decimal.TryParse(JB1030.Text, Nothing) = False Then
             JB1030.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -206,7 +206,7 @@ Partial Public Class JB522画
         End If
         JB1029.Text = StrConv(JB1029.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1029.Text) = False Then
+        If Decimal.TryParse(JB1029.Text, Nothing) = False Then
             JB1029.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -217,7 +217,7 @@ Partial Public Class JB522画
         End If
         JB1032.Text = StrConv(JB1032.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1032.Text) = False Then
+        If Decimal.TryParse(JB1032.Text, Nothing) = False Then
             JB1032.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -228,7 +228,7 @@ Partial Public Class JB522画
         End If
         JB1033.Text = StrConv(JB1033.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1033.Text) = False Then
+        If Decimal.TryParse(JB1033.Text, Nothing) = False Then
             JB1033.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -239,7 +239,7 @@ Partial Public Class JB522画
         End If
         JB1035.Text = StrConv(JB1035.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1035.Text) = False Then
+        If Decimal.TryParse(JB1035.Text, Nothing) = False Then
             JB1035.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -250,7 +250,7 @@ Partial Public Class JB522画
         End If
         JB1036.Text = StrConv(JB1036.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1036.Text) = False Then
+        If Decimal.TryParse(JB1036.Text, Nothing) = False Then
             JB1036.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -261,7 +261,7 @@ Partial Public Class JB522画
         End If
         JB1037.Text = StrConv(JB1037.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1037.Text) = False Then
+        If Decimal.TryParse(JB1037.Text, Nothing) = False Then
             JB1037.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -272,7 +272,7 @@ Partial Public Class JB522画
         End If
         JB1038.Text = StrConv(JB1038.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1038.Text) = False Then
+        If Decimal.TryParse(JB1038.Text, Nothing) = False Then
             JB1038.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -283,7 +283,7 @@ Partial Public Class JB522画
         End If
         JB1040.Text = StrConv(JB1040.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1040.Text) = False Then
+        If Decimal.TryParse(JB1040.Text, Nothing) = False Then
             JB1040.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -294,7 +294,7 @@ Partial Public Class JB522画
         End If
         JB1039.Text = StrConv(JB1039.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1039.Text) = False Then
+        If Decimal.TryParse(JB1039.Text, Nothing) = False Then
             JB1039.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -305,7 +305,7 @@ Partial Public Class JB522画
         End If
         JB1042.Text = StrConv(JB1042.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1042.Text) = False Then
+        If Decimal.TryParse(JB1042.Text, Nothing) = False Then
             JB1042.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -316,7 +316,7 @@ Partial Public Class JB522画
         End If
         JB1043.Text = StrConv(JB1043.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1043.Text) = False Then
+        If Decimal.TryParse(JB1043.Text, Nothing) = False Then
             JB1043.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -327,7 +327,7 @@ Partial Public Class JB522画
         End If
         JB1045.Text = StrConv(JB1045.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1045.Text) = False Then
+        If Decimal.TryParse(JB1045.Text, Nothing) = False Then
             JB1045.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -338,7 +338,7 @@ Partial Public Class JB522画
         End If
         JB1046.Text = StrConv(JB1046.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1046.Text) = False Then
+        If Decimal.TryParse(JB1046.Text, Nothing) = False Then
             JB1046.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -349,7 +349,7 @@ Partial Public Class JB522画
         End If
         JB1047.Text = StrConv(JB1047.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1047.Text) = False Then
+        If Decimal.TryParse(JB1047.Text, Nothing) = False Then
             JB1047.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -360,7 +360,7 @@ Partial Public Class JB522画
         End If
         JB1048.Text = StrConv(JB1048.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1048.Text) = False Then
+        If Decimal.TryParse(JB1048.Text, Nothing) = False Then
             JB1048.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -371,7 +371,7 @@ Partial Public Class JB522画
         End If
         JB1050.Text = StrConv(JB1050.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1050.Text) = False Then
+        If Decimal.TryParse(JB1050.Text, Nothing) = False Then
             JB1050.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -382,7 +382,7 @@ Partial Public Class JB522画
         End If
         JB1049.Text = StrConv(JB1049.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1049.Text) = False Then
+        If Decimal.TryParse(JB1049.Text, Nothing) = False Then
             JB1049.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -393,7 +393,7 @@ Partial Public Class JB522画
         End If
         JB1052.Text = StrConv(JB1052.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1052.Text) = False Then
+        If Decimal.TryParse(JB1052.Text, Nothing) = False Then
             JB1052.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -404,7 +404,7 @@ Partial Public Class JB522画
         End If
         JB1053.Text = StrConv(JB1053.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1053.Text) = False Then
+        If Decimal.TryParse(JB1053.Text, Nothing) = False Then
             JB1053.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -415,7 +415,7 @@ Partial Public Class JB522画
         End If
         JB1055.Text = StrConv(JB1055.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1055.Text) = False Then
+        If Decimal.TryParse(JB1055.Text, Nothing) = False Then
             JB1055.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -426,7 +426,7 @@ Partial Public Class JB522画
         End If
         JB1056.Text = StrConv(JB1056.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1056.Text) = False Then
+        If Decimal.TryParse(JB1056.Text, Nothing) = False Then
             JB1056.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -437,7 +437,7 @@ Partial Public Class JB522画
         End If
         JB1057.Text = StrConv(JB1057.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1057.Text) = False Then
+        If Decimal.TryParse(JB1057.Text, Nothing) = False Then
             JB1057.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -448,7 +448,7 @@ Partial Public Class JB522画
         End If
         JB1058.Text = StrConv(JB1058.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1058.Text) = False Then
+        If Decimal.TryParse(JB1058.Text, Nothing) = False Then
             JB1058.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -459,7 +459,7 @@ Partial Public Class JB522画
         End If
         JB1060.Text = StrConv(JB1060.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1060.Text) = False Then
+        If Decimal.TryParse(JB1060.Text, Nothing) = False Then
             JB1060.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -470,7 +470,7 @@ Partial Public Class JB522画
         End If
         JB1059.Text = StrConv(JB1059.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1059.Text) = False Then
+        If Decimal.TryParse(JB1059.Text, Nothing) = False Then
             JB1059.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -481,7 +481,7 @@ Partial Public Class JB522画
         End If
         JB1062.Text = StrConv(JB1062.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1062.Text) = False Then
+        If Decimal.TryParse(JB1062.Text, Nothing) = False Then
             JB1062.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -492,7 +492,7 @@ Partial Public Class JB522画
         End If
         JB1063.Text = StrConv(JB1063.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1063.Text) = False Then
+        If Decimal.TryParse(JB1063.Text, Nothing) = False Then
             JB1063.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -503,7 +503,7 @@ Partial Public Class JB522画
         End If
         JB1065.Text = StrConv(JB1065.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1065.Text) = False Then
+        If Decimal.TryParse(JB1065.Text, Nothing) = False Then
             JB1065.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -514,7 +514,7 @@ Partial Public Class JB522画
         End If
         JB1066.Text = StrConv(JB1066.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1066.Text) = False Then
+        If Decimal.TryParse(JB1066.Text, Nothing) = False Then
             JB1066.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -525,7 +525,7 @@ Partial Public Class JB522画
         End If
         JB1067.Text = StrConv(JB1067.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1067.Text) = False Then
+        If Decimal.TryParse(JB1067.Text, Nothing) = False Then
             JB1067.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -536,7 +536,7 @@ Partial Public Class JB522画
         End If
         JB1068.Text = StrConv(JB1068.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1068.Text) = False Then
+        If Decimal.TryParse(JB1068.Text, Nothing) = False Then
             JB1068.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -547,7 +547,7 @@ Partial Public Class JB522画
         End If
         JB1070.Text = StrConv(JB1070.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1070.Text) = False Then
+        If Decimal.TryParse(JB1070.Text, Nothing) = False Then
             JB1070.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -558,7 +558,7 @@ Partial Public Class JB522画
         End If
         JB1069.Text = StrConv(JB1069.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1069.Text) = False Then
+        If Decimal.TryParse(JB1069.Text, Nothing) = False Then
             JB1069.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -569,7 +569,7 @@ Partial Public Class JB522画
         End If
         JB1072.Text = StrConv(JB1072.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1072.Text) = False Then
+        If Decimal.TryParse(JB1072.Text, Nothing) = False Then
             JB1072.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -580,7 +580,7 @@ Partial Public Class JB522画
         End If
         JB1073.Text = StrConv(JB1073.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1073.Text) = False Then
+        If Decimal.TryParse(JB1073.Text, Nothing) = False Then
             JB1073.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -591,7 +591,7 @@ Partial Public Class JB522画
         End If
         JB1075.Text = StrConv(JB1075.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1075.Text) = False Then
+        If Decimal.TryParse(JB1075.Text, Nothing) = False Then
             JB1075.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -602,7 +602,7 @@ Partial Public Class JB522画
         End If
         JB1076.Text = StrConv(JB1076.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1076.Text) = False Then
+        If Decimal.TryParse(JB1076.Text, Nothing) = False Then
             JB1076.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -613,7 +613,7 @@ Partial Public Class JB522画
         End If
         JB1077.Text = StrConv(JB1077.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1077.Text) = False Then
+        If Decimal.TryParse(JB1077.Text, Nothing) = False Then
             JB1077.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -624,7 +624,7 @@ Partial Public Class JB522画
         End If
         JB1078.Text = StrConv(JB1078.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1078.Text) = False Then
+        If Decimal.TryParse(JB1078.Text, Nothing) = False Then
             JB1078.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -635,7 +635,7 @@ Partial Public Class JB522画
         End If
         JB1080.Text = StrConv(JB1080.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1080.Text) = False Then
+        If Decimal.TryParse(JB1080.Text, Nothing) = False Then
             JB1080.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -646,7 +646,7 @@ Partial Public Class JB522画
         End If
         JB1079.Text = StrConv(JB1079.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1079.Text) = False Then
+        If Decimal.TryParse(JB1079.Text, Nothing) = False Then
             JB1079.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -657,7 +657,7 @@ Partial Public Class JB522画
         End If
         JB1082.Text = StrConv(JB1082.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1082.Text) = False Then
+        If Decimal.TryParse(JB1082.Text, Nothing) = False Then
             JB1082.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -668,7 +668,7 @@ Partial Public Class JB522画
         End If
         JB1083.Text = StrConv(JB1083.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1083.Text) = False Then
+        If Decimal.TryParse(JB1083.Text, Nothing) = False Then
             JB1083.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -679,7 +679,7 @@ Partial Public Class JB522画
         End If
         JB1085.Text = StrConv(JB1085.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1085.Text) = False Then
+        If Decimal.TryParse(JB1085.Text, Nothing) = False Then
             JB1085.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -690,7 +690,7 @@ Partial Public Class JB522画
         End If
         JB1086.Text = StrConv(JB1086.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1086.Text) = False Then
+        If Decimal.TryParse(JB1086.Text, Nothing) = False Then
             JB1086.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -701,7 +701,7 @@ Partial Public Class JB522画
         End If
         JB1087.Text = StrConv(JB1087.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1087.Text) = False Then
+        If Decimal.TryParse(JB1087.Text, Nothing) = False Then
             JB1087.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -712,7 +712,7 @@ Partial Public Class JB522画
         End If
         JB1088.Text = StrConv(JB1088.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1088.Text) = False Then
+        If Decimal.TryParse(JB1088.Text, Nothing) = False Then
             JB1088.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -723,7 +723,7 @@ Partial Public Class JB522画
         End If
         JB1090.Text = StrConv(JB1090.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1090.Text) = False Then
+        If Decimal.TryParse(JB1090.Text, Nothing) = False Then
             JB1090.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -734,7 +734,7 @@ Partial Public Class JB522画
         End If
         JB1089.Text = StrConv(JB1089.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1089.Text) = False Then
+        If Decimal.TryParse(JB1089.Text, Nothing) = False Then
             JB1089.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -745,7 +745,7 @@ Partial Public Class JB522画
         End If
         JB1092.Text = StrConv(JB1092.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1092.Text) = False Then
+        If Decimal.TryParse(JB1092.Text, Nothing) = False Then
             JB1092.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -756,7 +756,7 @@ Partial Public Class JB522画
         End If
         JB1093.Text = StrConv(JB1093.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1093.Text) = False Then
+        If Decimal.TryParse(JB1093.Text, Nothing) = False Then
             JB1093.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -767,7 +767,7 @@ Partial Public Class JB522画
         End If
         JB1095.Text = StrConv(JB1095.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1095.Text) = False Then
+        If Decimal.TryParse(JB1095.Text, Nothing) = False Then
             JB1095.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -778,7 +778,7 @@ Partial Public Class JB522画
         End If
         JB1096.Text = StrConv(JB1096.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1096.Text) = False Then
+        If Decimal.TryParse(JB1096.Text, Nothing) = False Then
             JB1096.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -789,7 +789,7 @@ Partial Public Class JB522画
         End If
         JB1097.Text = StrConv(JB1097.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1097.Text) = False Then
+        If Decimal.TryParse(JB1097.Text, Nothing) = False Then
             JB1097.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -800,7 +800,7 @@ Partial Public Class JB522画
         End If
         JB1098.Text = StrConv(JB1098.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1098.Text) = False Then
+        If Decimal.TryParse(JB1098.Text, Nothing) = False Then
             JB1098.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -811,7 +811,7 @@ Partial Public Class JB522画
         End If
         JB1100.Text = StrConv(JB1100.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1100.Text) = False Then
+        If Decimal.TryParse(JB1100.Text, Nothing) = False Then
             JB1100.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -822,7 +822,7 @@ Partial Public Class JB522画
         End If
         JB1099.Text = StrConv(JB1099.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1099.Text) = False Then
+        If Decimal.TryParse(JB1099.Text, Nothing) = False Then
             JB1099.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -833,7 +833,7 @@ Partial Public Class JB522画
         End If
         JB1102.Text = StrConv(JB1102.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1102.Text) = False Then
+        If Decimal.TryParse(JB1102.Text, Nothing) = False Then
             JB1102.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -844,7 +844,7 @@ Partial Public Class JB522画
         End If
         JB1103.Text = StrConv(JB1103.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1103.Text) = False Then
+        If Decimal.TryParse(JB1103.Text, Nothing) = False Then
             JB1103.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -855,7 +855,7 @@ Partial Public Class JB522画
         End If
         JB1105.Text = StrConv(JB1105.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1105.Text) = False Then
+        If Decimal.TryParse(JB1105.Text, Nothing) = False Then
             JB1105.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -866,7 +866,7 @@ Partial Public Class JB522画
         End If
         JB1106.Text = StrConv(JB1106.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1106.Text) = False Then
+        If Decimal.TryParse(JB1106.Text, Nothing) = False Then
             JB1106.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -877,7 +877,7 @@ Partial Public Class JB522画
         End If
         JB1107.Text = StrConv(JB1107.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1107.Text) = False Then
+        If Decimal.TryParse(JB1107.Text, Nothing) = False Then
             JB1107.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -888,7 +888,7 @@ Partial Public Class JB522画
         End If
         JB1108.Text = StrConv(JB1108.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1108.Text) = False Then
+        If Decimal.TryParse(JB1108.Text, Nothing) = False Then
             JB1108.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -899,7 +899,7 @@ Partial Public Class JB522画
         End If
         JB1110.Text = StrConv(JB1110.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1110.Text) = False Then
+        If Decimal.TryParse(JB1110.Text, Nothing) = False Then
             JB1110.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -910,7 +910,7 @@ Partial Public Class JB522画
         End If
         JB1109.Text = StrConv(JB1109.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1109.Text) = False Then
+        If Decimal.TryParse(JB1109.Text, Nothing) = False Then
             JB1109.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -921,7 +921,7 @@ Partial Public Class JB522画
         End If
         JB1112.Text = StrConv(JB1112.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1112.Text) = False Then
+        If Decimal.TryParse(JB1112.Text, Nothing) = False Then
             JB1112.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -932,7 +932,7 @@ Partial Public Class JB522画
         End If
         JB1113.Text = StrConv(JB1113.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1113.Text) = False Then
+        If Decimal.TryParse(JB1113.Text, Nothing) = False Then
             JB1113.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -943,7 +943,7 @@ Partial Public Class JB522画
         End If
         JB1115.Text = StrConv(JB1115.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1115.Text) = False Then
+        If Decimal.TryParse(JB1115.Text, Nothing) = False Then
             JB1115.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -954,7 +954,7 @@ Partial Public Class JB522画
         End If
         JB1116.Text = StrConv(JB1116.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1116.Text) = False Then
+        If Decimal.TryParse(JB1116.Text, Nothing) = False Then
             JB1116.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -965,7 +965,7 @@ Partial Public Class JB522画
         End If
         JB1117.Text = StrConv(JB1117.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1117.Text) = False Then
+        If Decimal.TryParse(JB1117.Text, Nothing) = False Then
             JB1117.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -976,7 +976,7 @@ Partial Public Class JB522画
         End If
         JB1118.Text = StrConv(JB1118.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1118.Text) = False Then
+        If Decimal.TryParse(JB1118.Text, Nothing) = False Then
             JB1118.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -987,7 +987,7 @@ Partial Public Class JB522画
         End If
         JB1120.Text = StrConv(JB1120.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1120.Text) = False Then
+        If Decimal.TryParse(JB1120.Text, Nothing) = False Then
             JB1120.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -998,7 +998,7 @@ Partial Public Class JB522画
         End If
         JB1119.Text = StrConv(JB1119.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1119.Text) = False Then
+        If Decimal.TryParse(JB1119.Text, Nothing) = False Then
             JB1119.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -1009,7 +1009,7 @@ Partial Public Class JB522画
         End If
         JB1122.Text = StrConv(JB1122.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1122.Text) = False Then
+        If Decimal.TryParse(JB1122.Text, Nothing) = False Then
             JB1122.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -1020,7 +1020,7 @@ Partial Public Class JB522画
         End If
         JB1123.Text = StrConv(JB1123.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1123.Text) = False Then
+        If Decimal.TryParse(JB1123.Text, Nothing) = False Then
             JB1123.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -1031,7 +1031,7 @@ Partial Public Class JB522画
         End If
         JB1125.Text = StrConv(JB1125.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1125.Text) = False Then
+        If Decimal.TryParse(JB1125.Text, Nothing) = False Then
             JB1125.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -1042,7 +1042,7 @@ Partial Public Class JB522画
         End If
         JB1126.Text = StrConv(JB1126.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1126.Text) = False Then
+        If Decimal.TryParse(JB1126.Text, Nothing) = False Then
             JB1126.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -1053,7 +1053,7 @@ Partial Public Class JB522画
         End If
         JB1127.Text = StrConv(JB1127.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1127.Text) = False Then
+        If Decimal.TryParse(JB1127.Text, Nothing) = False Then
             JB1127.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -1064,7 +1064,7 @@ Partial Public Class JB522画
         End If
         JB1128.Text = StrConv(JB1128.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1128.Text) = False Then
+        If Decimal.TryParse(JB1128.Text, Nothing) = False Then
             JB1128.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -1075,7 +1075,7 @@ Partial Public Class JB522画
         End If
         JB1130.Text = StrConv(JB1130.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1130.Text) = False Then
+        If Decimal.TryParse(JB1130.Text, Nothing) = False Then
             JB1130.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -1086,7 +1086,7 @@ Partial Public Class JB522画
         End If
         JB1129.Text = StrConv(JB1129.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1129.Text) = False Then
+        If Decimal.TryParse(JB1129.Text, Nothing) = False Then
             JB1129.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -1097,7 +1097,7 @@ Partial Public Class JB522画
         End If
         JB1132.Text = StrConv(JB1132.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1132.Text) = False Then
+        If Decimal.TryParse(JB1132.Text, Nothing) = False Then
             JB1132.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -1108,7 +1108,7 @@ Partial Public Class JB522画
         End If
         JB1133.Text = StrConv(JB1133.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1133.Text) = False Then
+        If Decimal.TryParse(JB1133.Text, Nothing) = False Then
             JB1133.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -1119,7 +1119,7 @@ Partial Public Class JB522画
         End If
         JB1135.Text = StrConv(JB1135.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1135.Text) = False Then
+        If Decimal.TryParse(JB1135.Text, Nothing) = False Then
             JB1135.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -1130,7 +1130,7 @@ Partial Public Class JB522画
         End If
         JB1136.Text = StrConv(JB1136.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1136.Text) = False Then
+        If Decimal.TryParse(JB1136.Text, Nothing) = False Then
             JB1136.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -1141,7 +1141,7 @@ Partial Public Class JB522画
         End If
         JB1137.Text = StrConv(JB1137.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1137.Text) = False Then
+        If Decimal.TryParse(JB1137.Text, Nothing) = False Then
             JB1137.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -1152,7 +1152,7 @@ Partial Public Class JB522画
         End If
         JB1138.Text = StrConv(JB1138.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1138.Text) = False Then
+        If Decimal.TryParse(JB1138.Text, Nothing) = False Then
             JB1138.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -1163,7 +1163,7 @@ Partial Public Class JB522画
         End If
         JB1140.Text = StrConv(JB1140.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1140.Text) = False Then
+        If Decimal.TryParse(JB1140.Text, Nothing) = False Then
             JB1140.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -1174,7 +1174,7 @@ Partial Public Class JB522画
         End If
         JB1139.Text = StrConv(JB1139.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1139.Text) = False Then
+        If Decimal.TryParse(JB1139.Text, Nothing) = False Then
             JB1139.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -1185,7 +1185,7 @@ Partial Public Class JB522画
         End If
         JB1142.Text = StrConv(JB1142.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1142.Text) = False Then
+        If Decimal.TryParse(JB1142.Text, Nothing) = False Then
             JB1142.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -1196,7 +1196,7 @@ Partial Public Class JB522画
         End If
         JB1143.Text = StrConv(JB1143.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1143.Text) = False Then
+        If Decimal.TryParse(JB1143.Text, Nothing) = False Then
             JB1143.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -1207,7 +1207,7 @@ Partial Public Class JB522画
         End If
         JB1145.Text = StrConv(JB1145.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1145.Text) = False Then
+        If Decimal.TryParse(JB1145.Text, Nothing) = False Then
             JB1145.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -1218,7 +1218,7 @@ Partial Public Class JB522画
         End If
         JB1146.Text = StrConv(JB1146.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1146.Text) = False Then
+        If Decimal.TryParse(JB1146.Text, Nothing) = False Then
             JB1146.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -1229,7 +1229,7 @@ Partial Public Class JB522画
         End If
         JB1147.Text = StrConv(JB1147.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1147.Text) = False Then
+        If Decimal.TryParse(JB1147.Text, Nothing) = False Then
             JB1147.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -1240,7 +1240,7 @@ Partial Public Class JB522画
         End If
         JB1148.Text = StrConv(JB1148.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1148.Text) = False Then
+        If Decimal.TryParse(JB1148.Text, Nothing) = False Then
             JB1148.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -1251,7 +1251,7 @@ Partial Public Class JB522画
         End If
         JB1150.Text = StrConv(JB1150.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1150.Text) = False Then
+        If Decimal.TryParse(JB1150.Text, Nothing) = False Then
             JB1150.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -1262,7 +1262,7 @@ Partial Public Class JB522画
         End If
         JB1149.Text = StrConv(JB1149.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1149.Text) = False Then
+        If Decimal.TryParse(JB1149.Text, Nothing) = False Then
             JB1149.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -1273,7 +1273,7 @@ Partial Public Class JB522画
         End If
         JB1152.Text = StrConv(JB1152.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1152.Text) = False Then
+        If Decimal.TryParse(JB1152.Text, Nothing) = False Then
             JB1152.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -1284,7 +1284,7 @@ Partial Public Class JB522画
         End If
         JB1153.Text = StrConv(JB1153.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1153.Text) = False Then
+        If Decimal.TryParse(JB1153.Text, Nothing) = False Then
             JB1153.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -1295,7 +1295,7 @@ Partial Public Class JB522画
         End If
         JB1155.Text = StrConv(JB1155.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1155.Text) = False Then
+        If Decimal.TryParse(JB1155.Text, Nothing) = False Then
             JB1155.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -1306,7 +1306,7 @@ Partial Public Class JB522画
         End If
         JB1156.Text = StrConv(JB1156.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1156.Text) = False Then
+        If Decimal.TryParse(JB1156.Text, Nothing) = False Then
             JB1156.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -1317,7 +1317,7 @@ Partial Public Class JB522画
         End If
         JB1157.Text = StrConv(JB1157.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1157.Text) = False Then
+        If Decimal.TryParse(JB1157.Text, Nothing) = False Then
             JB1157.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -1328,7 +1328,7 @@ Partial Public Class JB522画
         End If
         JB1158.Text = StrConv(JB1158.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1158.Text) = False Then
+        If Decimal.TryParse(JB1158.Text, Nothing) = False Then
             JB1158.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -1339,7 +1339,7 @@ Partial Public Class JB522画
         End If
         JB1160.Text = StrConv(JB1160.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1160.Text) = False Then
+        If Decimal.TryParse(JB1160.Text, Nothing) = False Then
             JB1160.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -1350,7 +1350,7 @@ Partial Public Class JB522画
         End If
         JB1159.Text = StrConv(JB1159.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1159.Text) = False Then
+        If Decimal.TryParse(JB1159.Text, Nothing) = False Then
             JB1159.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -1361,7 +1361,7 @@ Partial Public Class JB522画
         End If
         JB1162.Text = StrConv(JB1162.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1162.Text) = False Then
+        If Decimal.TryParse(JB1162.Text, Nothing) = False Then
             JB1162.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -1372,7 +1372,7 @@ Partial Public Class JB522画
         End If
         JB1163.Text = StrConv(JB1163.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1163.Text) = False Then
+        If Decimal.TryParse(JB1163.Text, Nothing) = False Then
             JB1163.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -1383,7 +1383,7 @@ Partial Public Class JB522画
         End If
         JB1165.Text = StrConv(JB1165.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1165.Text) = False Then
+        If Decimal.TryParse(JB1165.Text, Nothing) = False Then
             JB1165.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -1394,7 +1394,7 @@ Partial Public Class JB522画
         End If
         JB1166.Text = StrConv(JB1166.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1166.Text) = False Then
+        If Decimal.TryParse(JB1166.Text, Nothing) = False Then
             JB1166.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -1405,7 +1405,7 @@ Partial Public Class JB522画
         End If
         JB1167.Text = StrConv(JB1167.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1167.Text) = False Then
+        If Decimal.TryParse(JB1167.Text, Nothing) = False Then
             JB1167.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -1416,7 +1416,7 @@ Partial Public Class JB522画
         End If
         JB1168.Text = StrConv(JB1168.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1168.Text) = False Then
+        If Decimal.TryParse(JB1168.Text, Nothing) = False Then
             JB1168.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -1427,7 +1427,7 @@ Partial Public Class JB522画
         End If
         JB1170.Text = StrConv(JB1170.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1170.Text) = False Then
+        If Decimal.TryParse(JB1170.Text, Nothing) = False Then
             JB1170.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -1438,7 +1438,7 @@ Partial Public Class JB522画
         End If
         JB1169.Text = StrConv(JB1169.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1169.Text) = False Then
+        If Decimal.TryParse(JB1169.Text, Nothing) = False Then
             JB1169.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -1449,7 +1449,7 @@ Partial Public Class JB522画
         End If
         JB1172.Text = StrConv(JB1172.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1172.Text) = False Then
+        If Decimal.TryParse(JB1172.Text, Nothing) = False Then
             JB1172.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -1460,7 +1460,7 @@ Partial Public Class JB522画
         End If
         JB1173.Text = StrConv(JB1173.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1173.Text) = False Then
+        If Decimal.TryParse(JB1173.Text, Nothing) = False Then
             JB1173.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -1471,7 +1471,7 @@ Partial Public Class JB522画
         End If
         JB1175.Text = StrConv(JB1175.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1175.Text) = False Then
+        If Decimal.TryParse(JB1175.Text, Nothing) = False Then
             JB1175.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -1482,7 +1482,7 @@ Partial Public Class JB522画
         End If
         JB1176.Text = StrConv(JB1176.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1176.Text) = False Then
+        If Decimal.TryParse(JB1176.Text, Nothing) = False Then
             JB1176.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -1493,7 +1493,7 @@ Partial Public Class JB522画
         End If
         JB1177.Text = StrConv(JB1177.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1177.Text) = False Then
+        If Decimal.TryParse(JB1177.Text, Nothing) = False Then
             JB1177.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -1504,7 +1504,7 @@ Partial Public Class JB522画
         End If
         JB1178.Text = StrConv(JB1178.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1178.Text) = False Then
+        If Decimal.TryParse(JB1178.Text, Nothing) = False Then
             JB1178.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -1515,7 +1515,7 @@ Partial Public Class JB522画
         End If
         JB1180.Text = StrConv(JB1180.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1180.Text) = False Then
+        If Decimal.TryParse(JB1180.Text, Nothing) = False Then
             JB1180.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True
@@ -1526,7 +1526,7 @@ Partial Public Class JB522画
         End If
         JB1179.Text = StrConv(JB1179.Text, VbStrConv.Narrow, 0)
 
-        If IsNumeric(JB1179.Text) = False Then
+        If Decimal.TryParse(JB1179.Text, Nothing) = False Then
             JB1179.Text = 0
             If ErrWK_Flg = False Then
                 ErrWK_Flg = True

@@ -20,13 +20,13 @@ Partial Public Class JB523画
         ' never Nothing when the focus call below runs.
         Dim objControl As TextBox = Nothing
         ' StrConv with Narrow turns full-width characters, including full-width digits, into their
-        ' half-width forms. This lets IsNumeric and Decimal.Parse read input typed in full-width
+        ' half-width forms. This lets Decimal.TryParse and Decimal.Parse read input typed in full-width
         ' mode. First row: JB1012, JB1013, JB1015 and JB1016 feed row total JB1011, while JB1019
         ' feeds only the column 9 total.
         JB1012.Text = StrConv(JB1012.Text, VbStrConv.Narrow, 0)
         ' Empty text is not numeric, so a blank field counts as an error too. It is reset to 0 and
         ' still triggers the message.
-        If Not IsNumeric(JB1012.Text) Then
+        If Not Decimal.TryParse(JB1012.Text, Nothing) Then
             ' The integer 0 is stored as the text "0", which keeps the field parseable by the
             ' totals below. What the user typed is discarded here, so the focus is the only
             ' pointer back to the bad field.
@@ -48,7 +48,7 @@ Partial Public Class JB523画
             JB1012.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1012.Text))
         End If
         JB1013.Text = StrConv(JB1013.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1013.Text) Then
+        If Not Decimal.TryParse(JB1013.Text, Nothing) Then
             JB1013.Text = 0
             If Not isError Then
                 isError = True
@@ -58,7 +58,7 @@ Partial Public Class JB523画
             JB1013.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1013.Text))
         End If
         JB1015.Text = StrConv(JB1015.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1015.Text) Then
+        If Not Decimal.TryParse(JB1015.Text, Nothing) Then
             JB1015.Text = 0
             If Not isError Then
                 isError = True
@@ -68,7 +68,7 @@ Partial Public Class JB523画
             JB1015.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1015.Text))
         End If
         JB1016.Text = StrConv(JB1016.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1016.Text) Then
+        If Not Decimal.TryParse(JB1016.Text, Nothing) Then
             JB1016.Text = 0
             If Not isError Then
                 isError = True
@@ -80,7 +80,7 @@ Partial Public Class JB523画
         ' Column 9 fields are checked and formatted like the others, but the row total JB1011
         ' leaves them out. They are summed only into JB1289.
         JB1019.Text = StrConv(JB1019.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1019.Text) Then
+        If Not Decimal.TryParse(JB1019.Text, Nothing) Then
             JB1019.Text = 0
             If Not isError Then
                 isError = True
@@ -92,7 +92,7 @@ Partial Public Class JB523画
         ' Second row: JB1022, JB1023, JB1025 and JB1026 feed row total JB1021, while JB1029 feeds
         ' only JB1289.
         JB1022.Text = StrConv(JB1022.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1022.Text) Then
+        If Not Decimal.TryParse(JB1022.Text, Nothing) Then
             JB1022.Text = 0
             If Not isError Then
                 isError = True
@@ -102,7 +102,7 @@ Partial Public Class JB523画
             JB1022.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1022.Text))
         End If
         JB1023.Text = StrConv(JB1023.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1023.Text) Then
+        If Not Decimal.TryParse(JB1023.Text, Nothing) Then
             JB1023.Text = 0
             If Not isError Then
                 isError = True
@@ -112,7 +112,7 @@ Partial Public Class JB523画
             JB1023.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1023.Text))
         End If
         JB1025.Text = StrConv(JB1025.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1025.Text) Then
+        If Not Decimal.TryParse(JB1025.Text, Nothing) Then
             JB1025.Text = 0
             If Not isError Then
                 isError = True
@@ -122,7 +122,7 @@ Partial Public Class JB523画
             JB1025.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1025.Text))
         End If
         JB1026.Text = StrConv(JB1026.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1026.Text) Then
+        If Not Decimal.TryParse(JB1026.Text, Nothing) Then
             JB1026.Text = 0
             If Not isError Then
                 isError = True
@@ -132,7 +132,7 @@ Partial Public Class JB523画
             JB1026.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1026.Text))
         End If
         JB1029.Text = StrConv(JB1029.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1029.Text) Then
+        If Not Decimal.TryParse(JB1029.Text, Nothing) Then
             JB1029.Text = 0
             If Not isError Then
                 isError = True
@@ -144,7 +144,7 @@ Partial Public Class JB523画
         ' Third row: JB1032, JB1033, JB1035 and JB1036 feed row total JB1031, while JB1039 feeds
         ' only JB1289.
         JB1032.Text = StrConv(JB1032.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1032.Text) Then
+        If Not Decimal.TryParse(JB1032.Text, Nothing) Then
             JB1032.Text = 0
             If Not isError Then
                 isError = True
@@ -154,7 +154,7 @@ Partial Public Class JB523画
             JB1032.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1032.Text))
         End If
         JB1033.Text = StrConv(JB1033.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1033.Text) Then
+        If Not Decimal.TryParse(JB1033.Text, Nothing) Then
             JB1033.Text = 0
             If Not isError Then
                 isError = True
@@ -164,7 +164,7 @@ Partial Public Class JB523画
             JB1033.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1033.Text))
         End If
         JB1035.Text = StrConv(JB1035.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1035.Text) Then
+        If Not Decimal.TryParse(JB1035.Text, Nothing) Then
             JB1035.Text = 0
             If Not isError Then
                 isError = True
@@ -174,7 +174,7 @@ Partial Public Class JB523画
             JB1035.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1035.Text))
         End If
         JB1036.Text = StrConv(JB1036.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1036.Text) Then
+        If Not Decimal.TryParse(JB1036.Text, Nothing) Then
             JB1036.Text = 0
             If Not isError Then
                 isError = True
@@ -184,7 +184,7 @@ Partial Public Class JB523画
             JB1036.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1036.Text))
         End If
         JB1039.Text = StrConv(JB1039.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1039.Text) Then
+        If Not Decimal.TryParse(JB1039.Text, Nothing) Then
             JB1039.Text = 0
             If Not isError Then
                 isError = True
@@ -196,7 +196,7 @@ Partial Public Class JB523画
         ' Fourth row: JB1042, JB1043, JB1045 and JB1046 feed row total JB1041, while JB1049 feeds
         ' only JB1289.
         JB1042.Text = StrConv(JB1042.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1042.Text) Then
+        If Not Decimal.TryParse(JB1042.Text, Nothing) Then
             JB1042.Text = 0
             If Not isError Then
                 isError = True
@@ -206,7 +206,7 @@ Partial Public Class JB523画
             JB1042.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1042.Text))
         End If
         JB1043.Text = StrConv(JB1043.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1043.Text) Then
+        If Not Decimal.TryParse(JB1043.Text, Nothing) Then
             JB1043.Text = 0
             If Not isError Then
                 isError = True
@@ -216,7 +216,7 @@ Partial Public Class JB523画
             JB1043.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1043.Text))
         End If
         JB1045.Text = StrConv(JB1045.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1045.Text) Then
+        If Not Decimal.TryParse(JB1045.Text, Nothing) Then
             JB1045.Text = 0
             If Not isError Then
                 isError = True
@@ -226,7 +226,7 @@ Partial Public Class JB523画
             JB1045.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1045.Text))
         End If
         JB1046.Text = StrConv(JB1046.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1046.Text) Then
+        If Not Decimal.TryParse(JB1046.Text, Nothing) Then
             JB1046.Text = 0
             If Not isError Then
                 isError = True
@@ -236,7 +236,7 @@ Partial Public Class JB523画
             JB1046.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1046.Text))
         End If
         JB1049.Text = StrConv(JB1049.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1049.Text) Then
+        If Not Decimal.TryParse(JB1049.Text, Nothing) Then
             JB1049.Text = 0
             If Not isError Then
                 isError = True
@@ -248,7 +248,7 @@ Partial Public Class JB523画
         ' Fifth row: JB1052, JB1053, JB1055 and JB1056 feed row total JB1051, while JB1059 feeds
         ' only JB1289.
         JB1052.Text = StrConv(JB1052.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1052.Text) Then
+        If Not Decimal.TryParse(JB1052.Text, Nothing) Then
             JB1052.Text = 0
             If Not isError Then
                 isError = True
@@ -258,7 +258,7 @@ Partial Public Class JB523画
             JB1052.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1052.Text))
         End If
         JB1053.Text = StrConv(JB1053.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1053.Text) Then
+        If Not Decimal.TryParse(JB1053.Text, Nothing) Then
             JB1053.Text = 0
             If Not isError Then
                 isError = True
@@ -268,7 +268,7 @@ Partial Public Class JB523画
             JB1053.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1053.Text))
         End If
         JB1055.Text = StrConv(JB1055.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1055.Text) Then
+        If Not Decimal.TryParse(JB1055.Text, Nothing) Then
             JB1055.Text = 0
             If Not isError Then
                 isError = True
@@ -278,7 +278,7 @@ Partial Public Class JB523画
             JB1055.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1055.Text))
         End If
         JB1056.Text = StrConv(JB1056.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1056.Text) Then
+        If Not Decimal.TryParse(JB1056.Text, Nothing) Then
             JB1056.Text = 0
             If Not isError Then
                 isError = True
@@ -288,7 +288,7 @@ Partial Public Class JB523画
             JB1056.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1056.Text))
         End If
         JB1059.Text = StrConv(JB1059.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1059.Text) Then
+        If Not Decimal.TryParse(JB1059.Text, Nothing) Then
             JB1059.Text = 0
             If Not isError Then
                 isError = True
@@ -300,7 +300,7 @@ Partial Public Class JB523画
         ' Sixth row: JB1062, JB1063, JB1065 and JB1066 feed row total JB1061, while JB1069 feeds
         ' only JB1289.
         JB1062.Text = StrConv(JB1062.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1062.Text) Then
+        If Not Decimal.TryParse(JB1062.Text, Nothing) Then
             JB1062.Text = 0
             If Not isError Then
                 isError = True
@@ -310,7 +310,7 @@ Partial Public Class JB523画
             JB1062.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1062.Text))
         End If
         JB1063.Text = StrConv(JB1063.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1063.Text) Then
+        If Not Decimal.TryParse(JB1063.Text, Nothing) Then
             JB1063.Text = 0
             If Not isError Then
                 isError = True
@@ -320,7 +320,7 @@ Partial Public Class JB523画
             JB1063.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1063.Text))
         End If
         JB1065.Text = StrConv(JB1065.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1065.Text) Then
+        If Not Decimal.TryParse(JB1065.Text, Nothing) Then
             JB1065.Text = 0
             If Not isError Then
                 isError = True
@@ -330,7 +330,7 @@ Partial Public Class JB523画
             JB1065.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1065.Text))
         End If
         JB1066.Text = StrConv(JB1066.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1066.Text) Then
+        If Not Decimal.TryParse(JB1066.Text, Nothing) Then
             JB1066.Text = 0
             If Not isError Then
                 isError = True
@@ -340,7 +340,7 @@ Partial Public Class JB523画
             JB1066.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1066.Text))
         End If
         JB1069.Text = StrConv(JB1069.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1069.Text) Then
+        If Not Decimal.TryParse(JB1069.Text, Nothing) Then
             JB1069.Text = 0
             If Not isError Then
                 isError = True
@@ -352,7 +352,7 @@ Partial Public Class JB523画
         ' Seventh row: JB1072, JB1073, JB1075 and JB1076 feed row total JB1071, while JB1079 feeds
         ' only JB1289.
         JB1072.Text = StrConv(JB1072.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1072.Text) Then
+        If Not Decimal.TryParse(JB1072.Text, Nothing) Then
             JB1072.Text = 0
             If Not isError Then
                 isError = True
@@ -362,7 +362,7 @@ Partial Public Class JB523画
             JB1072.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1072.Text))
         End If
         JB1073.Text = StrConv(JB1073.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1073.Text) Then
+        If Not Decimal.TryParse(JB1073.Text, Nothing) Then
             JB1073.Text = 0
             If Not isError Then
                 isError = True
@@ -372,7 +372,7 @@ Partial Public Class JB523画
             JB1073.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1073.Text))
         End If
         JB1075.Text = StrConv(JB1075.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1075.Text) Then
+        If Not Decimal.TryParse(JB1075.Text, Nothing) Then
             JB1075.Text = 0
             If Not isError Then
                 isError = True
@@ -382,7 +382,7 @@ Partial Public Class JB523画
             JB1075.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1075.Text))
         End If
         JB1076.Text = StrConv(JB1076.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1076.Text) Then
+        If Not Decimal.TryParse(JB1076.Text, Nothing) Then
             JB1076.Text = 0
             If Not isError Then
                 isError = True
@@ -392,7 +392,7 @@ Partial Public Class JB523画
             JB1076.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1076.Text))
         End If
         JB1079.Text = StrConv(JB1079.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1079.Text) Then
+        If Not Decimal.TryParse(JB1079.Text, Nothing) Then
             JB1079.Text = 0
             If Not isError Then
                 isError = True
@@ -404,7 +404,7 @@ Partial Public Class JB523画
         ' Eighth row: JB1082, JB1083, JB1085 and JB1086 feed row total JB1081, while JB1089 feeds
         ' only JB1289.
         JB1082.Text = StrConv(JB1082.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1082.Text) Then
+        If Not Decimal.TryParse(JB1082.Text, Nothing) Then
             JB1082.Text = 0
             If Not isError Then
                 isError = True
@@ -414,7 +414,7 @@ Partial Public Class JB523画
             JB1082.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1082.Text))
         End If
         JB1083.Text = StrConv(JB1083.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1083.Text) Then
+        If Not Decimal.TryParse(JB1083.Text, Nothing) Then
             JB1083.Text = 0
             If Not isError Then
                 isError = True
@@ -424,7 +424,7 @@ Partial Public Class JB523画
             JB1083.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1083.Text))
         End If
         JB1085.Text = StrConv(JB1085.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1085.Text) Then
+        If Not Decimal.TryParse(JB1085.Text, Nothing) Then
             JB1085.Text = 0
             If Not isError Then
                 isError = True
@@ -434,7 +434,7 @@ Partial Public Class JB523画
             JB1085.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1085.Text))
         End If
         JB1086.Text = StrConv(JB1086.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1086.Text) Then
+        If Not Decimal.TryParse(JB1086.Text, Nothing) Then
             JB1086.Text = 0
             If Not isError Then
                 isError = True
@@ -444,7 +444,7 @@ Partial Public Class JB523画
             JB1086.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1086.Text))
         End If
         JB1089.Text = StrConv(JB1089.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1089.Text) Then
+        If Not Decimal.TryParse(JB1089.Text, Nothing) Then
             JB1089.Text = 0
             If Not isError Then
                 isError = True
@@ -456,7 +456,7 @@ Partial Public Class JB523画
         ' Ninth row: JB1092, JB1093, JB1095 and JB1096 feed row total JB1091, while JB1099 feeds
         ' only JB1289.
         JB1092.Text = StrConv(JB1092.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1092.Text) Then
+        If Not Decimal.TryParse(JB1092.Text, Nothing) Then
             JB1092.Text = 0
             If Not isError Then
                 isError = True
@@ -466,7 +466,7 @@ Partial Public Class JB523画
             JB1092.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1092.Text))
         End If
         JB1093.Text = StrConv(JB1093.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1093.Text) Then
+        If Not Decimal.TryParse(JB1093.Text, Nothing) Then
             JB1093.Text = 0
             If Not isError Then
                 isError = True
@@ -476,7 +476,7 @@ Partial Public Class JB523画
             JB1093.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1093.Text))
         End If
         JB1095.Text = StrConv(JB1095.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1095.Text) Then
+        If Not Decimal.TryParse(JB1095.Text, Nothing) Then
             JB1095.Text = 0
             If Not isError Then
                 isError = True
@@ -486,7 +486,7 @@ Partial Public Class JB523画
             JB1095.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1095.Text))
         End If
         JB1096.Text = StrConv(JB1096.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1096.Text) Then
+        If Not Decimal.TryParse(JB1096.Text, Nothing) Then
             JB1096.Text = 0
             If Not isError Then
                 isError = True
@@ -496,7 +496,7 @@ Partial Public Class JB523画
             JB1096.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1096.Text))
         End If
         JB1099.Text = StrConv(JB1099.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1099.Text) Then
+        If Not Decimal.TryParse(JB1099.Text, Nothing) Then
             JB1099.Text = 0
             If Not isError Then
                 isError = True
@@ -508,7 +508,7 @@ Partial Public Class JB523画
         ' Tenth row: JB1102, JB1103, JB1105 and JB1106 feed row total JB1101, while JB1109 feeds
         ' only JB1289.
         JB1102.Text = StrConv(JB1102.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1102.Text) Then
+        If Not Decimal.TryParse(JB1102.Text, Nothing) Then
             JB1102.Text = 0
             If Not isError Then
                 isError = True
@@ -518,7 +518,7 @@ Partial Public Class JB523画
             JB1102.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1102.Text))
         End If
         JB1103.Text = StrConv(JB1103.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1103.Text) Then
+        If Not Decimal.TryParse(JB1103.Text, Nothing) Then
             JB1103.Text = 0
             If Not isError Then
                 isError = True
@@ -528,7 +528,7 @@ Partial Public Class JB523画
             JB1103.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1103.Text))
         End If
         JB1105.Text = StrConv(JB1105.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1105.Text) Then
+        If Not Decimal.TryParse(JB1105.Text, Nothing) Then
             JB1105.Text = 0
             If Not isError Then
                 isError = True
@@ -538,7 +538,7 @@ Partial Public Class JB523画
             JB1105.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1105.Text))
         End If
         JB1106.Text = StrConv(JB1106.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1106.Text) Then
+        If Not Decimal.TryParse(JB1106.Text, Nothing) Then
             JB1106.Text = 0
             If Not isError Then
                 isError = True
@@ -548,7 +548,7 @@ Partial Public Class JB523画
             JB1106.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1106.Text))
         End If
         JB1109.Text = StrConv(JB1109.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1109.Text) Then
+        If Not Decimal.TryParse(JB1109.Text, Nothing) Then
             JB1109.Text = 0
             If Not isError Then
                 isError = True
@@ -560,7 +560,7 @@ Partial Public Class JB523画
         ' Eleventh row: JB1112, JB1113, JB1115 and JB1116 feed row total JB1111, while JB1119
         ' feeds only JB1289.
         JB1112.Text = StrConv(JB1112.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1112.Text) Then
+        If Not Decimal.TryParse(JB1112.Text, Nothing) Then
             JB1112.Text = 0
             If Not isError Then
                 isError = True
@@ -570,7 +570,7 @@ Partial Public Class JB523画
             JB1112.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1112.Text))
         End If
         JB1113.Text = StrConv(JB1113.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1113.Text) Then
+        If Not Decimal.TryParse(JB1113.Text, Nothing) Then
             JB1113.Text = 0
             If Not isError Then
                 isError = True
@@ -580,7 +580,7 @@ Partial Public Class JB523画
             JB1113.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1113.Text))
         End If
         JB1115.Text = StrConv(JB1115.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1115.Text) Then
+        If Not Decimal.TryParse(JB1115.Text, Nothing) Then
             JB1115.Text = 0
             If Not isError Then
                 isError = True
@@ -590,7 +590,7 @@ Partial Public Class JB523画
             JB1115.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1115.Text))
         End If
         JB1116.Text = StrConv(JB1116.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1116.Text) Then
+        If Not Decimal.TryParse(JB1116.Text, Nothing) Then
             JB1116.Text = 0
             If Not isError Then
                 isError = True
@@ -600,7 +600,7 @@ Partial Public Class JB523画
             JB1116.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1116.Text))
         End If
         JB1119.Text = StrConv(JB1119.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1119.Text) Then
+        If Not Decimal.TryParse(JB1119.Text, Nothing) Then
             JB1119.Text = 0
             If Not isError Then
                 isError = True
@@ -612,7 +612,7 @@ Partial Public Class JB523画
         ' Twelfth row: JB1122, JB1123, JB1125 and JB1126 feed row total JB1121, while JB1129 feeds
         ' only JB1289.
         JB1122.Text = StrConv(JB1122.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1122.Text) Then
+        If Not Decimal.TryParse(JB1122.Text, Nothing) Then
             JB1122.Text = 0
             If Not isError Then
                 isError = True
@@ -622,7 +622,7 @@ Partial Public Class JB523画
             JB1122.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1122.Text))
         End If
         JB1123.Text = StrConv(JB1123.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1123.Text) Then
+        If Not Decimal.TryParse(JB1123.Text, Nothing) Then
             JB1123.Text = 0
             If Not isError Then
                 isError = True
@@ -632,7 +632,7 @@ Partial Public Class JB523画
             JB1123.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1123.Text))
         End If
         JB1125.Text = StrConv(JB1125.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1125.Text) Then
+        If Not Decimal.TryParse(JB1125.Text, Nothing) Then
             JB1125.Text = 0
             If Not isError Then
                 isError = True
@@ -642,7 +642,7 @@ Partial Public Class JB523画
             JB1125.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1125.Text))
         End If
         JB1126.Text = StrConv(JB1126.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1126.Text) Then
+        If Not Decimal.TryParse(JB1126.Text, Nothing) Then
             JB1126.Text = 0
             If Not isError Then
                 isError = True
@@ -652,7 +652,7 @@ Partial Public Class JB523画
             JB1126.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1126.Text))
         End If
         JB1129.Text = StrConv(JB1129.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1129.Text) Then
+        If Not Decimal.TryParse(JB1129.Text, Nothing) Then
             JB1129.Text = 0
             If Not isError Then
                 isError = True
@@ -664,7 +664,7 @@ Partial Public Class JB523画
         ' Thirteenth row: JB1132, JB1133, JB1135 and JB1136 feed row total JB1131, while JB1139
         ' feeds only JB1289.
         JB1132.Text = StrConv(JB1132.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1132.Text) Then
+        If Not Decimal.TryParse(JB1132.Text, Nothing) Then
             JB1132.Text = 0
             If Not isError Then
                 isError = True
@@ -674,7 +674,7 @@ Partial Public Class JB523画
             JB1132.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1132.Text))
         End If
         JB1133.Text = StrConv(JB1133.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1133.Text) Then
+        If Not Decimal.TryParse(JB1133.Text, Nothing) Then
             JB1133.Text = 0
             If Not isError Then
                 isError = True
@@ -684,7 +684,7 @@ Partial Public Class JB523画
             JB1133.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1133.Text))
         End If
         JB1135.Text = StrConv(JB1135.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1135.Text) Then
+        If Not Decimal.TryParse(JB1135.Text, Nothing) Then
             JB1135.Text = 0
             If Not isError Then
                 isError = True
@@ -694,7 +694,7 @@ Partial Public Class JB523画
             JB1135.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1135.Text))
         End If
         JB1136.Text = StrConv(JB1136.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1136.Text) Then
+        If Not Decimal.TryParse(JB1136.Text, Nothing) Then
             JB1136.Text = 0
             If Not isError Then
                 isError = True
@@ -704,7 +704,7 @@ Partial Public Class JB523画
             JB1136.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1136.Text))
         End If
         JB1139.Text = StrConv(JB1139.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1139.Text) Then
+        If Not Decimal.TryParse(JB1139.Text, Nothing) Then
             JB1139.Text = 0
             If Not isError Then
                 isError = True
@@ -716,7 +716,7 @@ Partial Public Class JB523画
         ' Fourteenth row: JB1142, JB1143, JB1145 and JB1146 feed row total JB1141, while JB1149
         ' feeds only JB1289.
         JB1142.Text = StrConv(JB1142.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1142.Text) Then
+        If Not Decimal.TryParse(JB1142.Text, Nothing) Then
             JB1142.Text = 0
             If Not isError Then
                 isError = True
@@ -726,7 +726,7 @@ Partial Public Class JB523画
             JB1142.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1142.Text))
         End If
         JB1143.Text = StrConv(JB1143.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1143.Text) Then
+        If Not Decimal.TryParse(JB1143.Text, Nothing) Then
             JB1143.Text = 0
             If Not isError Then
                 isError = True
@@ -736,7 +736,7 @@ Partial Public Class JB523画
             JB1143.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1143.Text))
         End If
         JB1145.Text = StrConv(JB1145.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1145.Text) Then
+        If Not Decimal.TryParse(JB1145.Text, Nothing) Then
             JB1145.Text = 0
             If Not isError Then
                 isError = True
@@ -746,7 +746,7 @@ Partial Public Class JB523画
             JB1145.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1145.Text))
         End If
         JB1146.Text = StrConv(JB1146.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1146.Text) Then
+        If Not Decimal.TryParse(JB1146.Text, Nothing) Then
             JB1146.Text = 0
             If Not isError Then
                 isError = True
@@ -756,7 +756,7 @@ Partial Public Class JB523画
             JB1146.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1146.Text))
         End If
         JB1149.Text = StrConv(JB1149.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1149.Text) Then
+        If Not Decimal.TryParse(JB1149.Text, Nothing) Then
             JB1149.Text = 0
             If Not isError Then
                 isError = True
@@ -768,7 +768,7 @@ Partial Public Class JB523画
         ' Fifteenth row: JB1152, JB1153, JB1155 and JB1156 feed row total JB1151, while JB1159
         ' feeds only JB1289.
         JB1152.Text = StrConv(JB1152.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1152.Text) Then
+        If Not Decimal.TryParse(JB1152.Text, Nothing) Then
             JB1152.Text = 0
             If Not isError Then
                 isError = True
@@ -778,7 +778,7 @@ Partial Public Class JB523画
             JB1152.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1152.Text))
         End If
         JB1153.Text = StrConv(JB1153.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1153.Text) Then
+        If Not Decimal.TryParse(JB1153.Text, Nothing) Then
             JB1153.Text = 0
             If Not isError Then
                 isError = True
@@ -788,7 +788,7 @@ Partial Public Class JB523画
             JB1153.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1153.Text))
         End If
         JB1155.Text = StrConv(JB1155.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1155.Text) Then
+        If Not Decimal.TryParse(JB1155.Text, Nothing) Then
             JB1155.Text = 0
             If Not isError Then
                 isError = True
@@ -798,7 +798,7 @@ Partial Public Class JB523画
             JB1155.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1155.Text))
         End If
         JB1156.Text = StrConv(JB1156.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1156.Text) Then
+        If Not Decimal.TryParse(JB1156.Text, Nothing) Then
             JB1156.Text = 0
             If Not isError Then
                 isError = True
@@ -808,7 +808,7 @@ Partial Public Class JB523画
             JB1156.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1156.Text))
         End If
         JB1159.Text = StrConv(JB1159.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1159.Text) Then
+        If Not Decimal.TryParse(JB1159.Text, Nothing) Then
             JB1159.Text = 0
             If Not isError Then
                 isError = True
@@ -820,7 +820,7 @@ Partial Public Class JB523画
         ' Sixteenth row: JB1162, JB1163, JB1165 and JB1166 feed row total JB1161, while JB1169
         ' feeds only JB1289.
         JB1162.Text = StrConv(JB1162.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1162.Text) Then
+        If Not Decimal.TryParse(JB1162.Text, Nothing) Then
             JB1162.Text = 0
             If Not isError Then
                 isError = True
@@ -830,7 +830,7 @@ Partial Public Class JB523画
             JB1162.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1162.Text))
         End If
         JB1163.Text = StrConv(JB1163.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1163.Text) Then
+        If Not Decimal.TryParse(JB1163.Text, Nothing) Then
             JB1163.Text = 0
             If Not isError Then
                 isError = True
@@ -840,7 +840,7 @@ Partial Public Class JB523画
             JB1163.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1163.Text))
         End If
         JB1165.Text = StrConv(JB1165.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1165.Text) Then
+        If Not Decimal.TryParse(JB1165.Text, Nothing) Then
             JB1165.Text = 0
             If Not isError Then
                 isError = True
@@ -850,7 +850,7 @@ Partial Public Class JB523画
             JB1165.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1165.Text))
         End If
         JB1166.Text = StrConv(JB1166.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1166.Text) Then
+        If Not Decimal.TryParse(JB1166.Text, Nothing) Then
             JB1166.Text = 0
             If Not isError Then
                 isError = True
@@ -860,7 +860,7 @@ Partial Public Class JB523画
             JB1166.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1166.Text))
         End If
         JB1169.Text = StrConv(JB1169.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1169.Text) Then
+        If Not Decimal.TryParse(JB1169.Text, Nothing) Then
             JB1169.Text = 0
             If Not isError Then
                 isError = True
@@ -873,7 +873,7 @@ Partial Public Class JB523画
         ' JB1179 feeds only JB1289. This is the last field checked, so it gets focus only when it
         ' is the sole invalid one.
         JB1172.Text = StrConv(JB1172.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1172.Text) Then
+        If Not Decimal.TryParse(JB1172.Text, Nothing) Then
             JB1172.Text = 0
             If Not isError Then
                 isError = True
@@ -883,7 +883,7 @@ Partial Public Class JB523画
             JB1172.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1172.Text))
         End If
         JB1173.Text = StrConv(JB1173.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1173.Text) Then
+        If Not Decimal.TryParse(JB1173.Text, Nothing) Then
             JB1173.Text = 0
             If Not isError Then
                 isError = True
@@ -893,7 +893,7 @@ Partial Public Class JB523画
             JB1173.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1173.Text))
         End If
         JB1175.Text = StrConv(JB1175.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1175.Text) Then
+        If Not Decimal.TryParse(JB1175.Text, Nothing) Then
             JB1175.Text = 0
             If Not isError Then
                 isError = True
@@ -903,7 +903,7 @@ Partial Public Class JB523画
             JB1175.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1175.Text))
         End If
         JB1176.Text = StrConv(JB1176.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1176.Text) Then
+        If Not Decimal.TryParse(JB1176.Text, Nothing) Then
             JB1176.Text = 0
             If Not isError Then
                 isError = True
@@ -913,7 +913,7 @@ Partial Public Class JB523画
             JB1176.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1176.Text))
         End If
         JB1179.Text = StrConv(JB1179.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB1179.Text) Then
+        If Not Decimal.TryParse(JB1179.Text, Nothing) Then
             JB1179.Text = 0
             If Not isError Then
                 isError = True

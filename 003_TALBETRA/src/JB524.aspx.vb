@@ -29,8 +29,8 @@ Partial Public Class JB524画
         JB1012.text = StrConv(JB1012.text, VbStrConv.Narrow, 0)
         ' The text was narrowed just above, so full-width digits, commas, periods and signs typed
         ' through an IME become their ASCII forms before this test. An empty or blank box fails
-        ' IsNumeric, so leaving a cell empty counts as an error and the cell becomes 0.
-        If IsNumeric(JB1012.text) = False Then
+        ' Decimal.TryParse, so leaving a cell empty counts as an error and the cell becomes 0.
+        If Decimal.TryParse(JB1012.text, Nothing) = False Then
             ' The Integer 0 is converted to the text "0". The rejected text is discarded, so the
             ' user sees 0 in place of what was typed, and every total below counts this cell as
             ' zero.
@@ -54,7 +54,7 @@ Partial Public Class JB524画
         ' Same steps as the field above. Each remaining input repeats them unchanged, and only the
         ' first failure in this order decides the focus.
         JB1013.text = StrConv(JB1013.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1013.text) = False Then
+        If Decimal.TryParse(JB1013.text, Nothing) = False Then
             JB1013.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -67,7 +67,7 @@ Partial Public Class JB524画
         ' This method reads no column 4 field in any row; after column 3 it goes straight to
         ' column 5.
         JB1015.text = StrConv(JB1015.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1015.text) = False Then
+        If Decimal.TryParse(JB1015.text, Nothing) = False Then
             JB1015.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -78,7 +78,7 @@ Partial Public Class JB524画
         End If
 
         JB1016.text = StrConv(JB1016.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1016.text) = False Then
+        If Decimal.TryParse(JB1016.text, Nothing) = False Then
             JB1016.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -89,7 +89,7 @@ Partial Public Class JB524画
         End If
 
         JB1017.text = StrConv(JB1017.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1017.text) = False Then
+        If Decimal.TryParse(JB1017.text, Nothing) = False Then
             JB1017.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -100,7 +100,7 @@ Partial Public Class JB524画
         End If
 
         JB1018.text = StrConv(JB1018.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1018.text) = False Then
+        If Decimal.TryParse(JB1018.text, Nothing) = False Then
             JB1018.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -113,7 +113,7 @@ Partial Public Class JB524画
         ' Column 9 is checked and formatted like the other inputs. However, the row total in
         ' column 1 leaves it out, and it is summed only into its own column total, JB1289.
         JB1019.text = StrConv(JB1019.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1019.text) = False Then
+        If Decimal.TryParse(JB1019.text, Nothing) = False Then
             JB1019.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -126,7 +126,7 @@ Partial Public Class JB524画
         ' Row 02 starts here. Every row repeats the same seven inputs in the same column order as
         ' row 01.
         JB1022.text = StrConv(JB1022.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1022.text) = False Then
+        If Decimal.TryParse(JB1022.text, Nothing) = False Then
             JB1022.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -137,7 +137,7 @@ Partial Public Class JB524画
         End If
 
         JB1023.text = StrConv(JB1023.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1023.text) = False Then
+        If Decimal.TryParse(JB1023.text, Nothing) = False Then
             JB1023.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -148,7 +148,7 @@ Partial Public Class JB524画
         End If
 
         JB1025.text = StrConv(JB1025.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1025.text) = False Then
+        If Decimal.TryParse(JB1025.text, Nothing) = False Then
             JB1025.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -159,7 +159,7 @@ Partial Public Class JB524画
         End If
 
         JB1026.text = StrConv(JB1026.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1026.text) = False Then
+        If Decimal.TryParse(JB1026.text, Nothing) = False Then
             JB1026.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -170,7 +170,7 @@ Partial Public Class JB524画
         End If
 
         JB1027.text = StrConv(JB1027.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1027.text) = False Then
+        If Decimal.TryParse(JB1027.text, Nothing) = False Then
             JB1027.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -181,7 +181,7 @@ Partial Public Class JB524画
         End If
 
         JB1028.text = StrConv(JB1028.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1028.text) = False Then
+        If Decimal.TryParse(JB1028.text, Nothing) = False Then
             JB1028.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -192,7 +192,7 @@ Partial Public Class JB524画
         End If
 
         JB1029.text = StrConv(JB1029.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1029.text) = False Then
+        If Decimal.TryParse(JB1029.text, Nothing) = False Then
             JB1029.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -203,7 +203,7 @@ Partial Public Class JB524画
         End If
 
         JB1032.text = StrConv(JB1032.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1032.text) = False Then
+        If Decimal.TryParse(JB1032.text, Nothing) = False Then
             JB1032.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -214,7 +214,7 @@ Partial Public Class JB524画
         End If
 
         JB1033.text = StrConv(JB1033.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1033.text) = False Then
+        If Decimal.TryParse(JB1033.text, Nothing) = False Then
             JB1033.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -225,7 +225,7 @@ Partial Public Class JB524画
         End If
 
         JB1035.text = StrConv(JB1035.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1035.text) = False Then
+        If Decimal.TryParse(JB1035.text, Nothing) = False Then
             JB1035.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -236,7 +236,7 @@ Partial Public Class JB524画
         End If
 
         JB1036.text = StrConv(JB1036.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1036.text) = False Then
+        If Decimal.TryParse(JB1036.text, Nothing) = False Then
             JB1036.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -247,7 +247,7 @@ Partial Public Class JB524画
         End If
 
         JB1037.text = StrConv(JB1037.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1037.text) = False Then
+        If Decimal.TryParse(JB1037.text, Nothing) = False Then
             JB1037.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -258,7 +258,7 @@ Partial Public Class JB524画
         End If
 
         JB1038.text = StrConv(JB1038.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1038.text) = False Then
+        If Decimal.TryParse(JB1038.text, Nothing) = False Then
             JB1038.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -269,7 +269,7 @@ Partial Public Class JB524画
         End If
 
         JB1039.text = StrConv(JB1039.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1039.text) = False Then
+        If Decimal.TryParse(JB1039.text, Nothing) = False Then
             JB1039.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -280,7 +280,7 @@ Partial Public Class JB524画
         End If
 
         JB1042.text = StrConv(JB1042.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1042.text) = False Then
+        If Decimal.TryParse(JB1042.text, Nothing) = False Then
             JB1042.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -291,7 +291,7 @@ Partial Public Class JB524画
         End If
 
         JB1043.text = StrConv(JB1043.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1043.text) = False Then
+        If Decimal.TryParse(JB1043.text, Nothing) = False Then
             JB1043.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -302,7 +302,7 @@ Partial Public Class JB524画
         End If
 
         JB1045.text = StrConv(JB1045.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1045.text) = False Then
+        If Decimal.TryParse(JB1045.text, Nothing) = False Then
             JB1045.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -313,7 +313,7 @@ Partial Public Class JB524画
         End If
 
         JB1046.text = StrConv(JB1046.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1046.text) = False Then
+        If Decimal.TryParse(JB1046.text, Nothing) = False Then
             JB1046.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -324,7 +324,7 @@ Partial Public Class JB524画
         End If
 
         JB1047.text = StrConv(JB1047.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1047.text) = False Then
+        If Decimal.TryParse(JB1047.text, Nothing) = False Then
             JB1047.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -335,7 +335,7 @@ Partial Public Class JB524画
         End If
 
         JB1048.text = StrConv(JB1048.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1048.text) = False Then
+        If Decimal.TryParse(JB1048.text, Nothing) = False Then
             JB1048.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -346,7 +346,7 @@ Partial Public Class JB524画
         End If
 
         JB1049.text = StrConv(JB1049.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1049.text) = False Then
+        If Decimal.TryParse(JB1049.text, Nothing) = False Then
             JB1049.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -357,7 +357,7 @@ Partial Public Class JB524画
         End If
 
         JB1052.text = StrConv(JB1052.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1052.text) = False Then
+        If Decimal.TryParse(JB1052.text, Nothing) = False Then
             JB1052.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -368,7 +368,7 @@ Partial Public Class JB524画
         End If
 
         JB1053.text = StrConv(JB1053.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1053.text) = False Then
+        If Decimal.TryParse(JB1053.text, Nothing) = False Then
             JB1053.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -379,7 +379,7 @@ Partial Public Class JB524画
         End If
 
         JB1055.text = StrConv(JB1055.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1055.text) = False Then
+        If Decimal.TryParse(JB1055.text, Nothing) = False Then
             JB1055.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -390,7 +390,7 @@ Partial Public Class JB524画
         End If
 
         JB1056.text = StrConv(JB1056.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1056.text) = False Then
+        If Decimal.TryParse(JB1056.text, Nothing) = False Then
             JB1056.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -401,7 +401,7 @@ Partial Public Class JB524画
         End If
 
         JB1057.text = StrConv(JB1057.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1057.text) = False Then
+        If Decimal.TryParse(JB1057.text, Nothing) = False Then
             JB1057.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -412,7 +412,7 @@ Partial Public Class JB524画
         End If
 
         JB1058.text = StrConv(JB1058.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1058.text) = False Then
+        If Decimal.TryParse(JB1058.text, Nothing) = False Then
             JB1058.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -423,7 +423,7 @@ Partial Public Class JB524画
         End If
 
         JB1059.text = StrConv(JB1059.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1059.text) = False Then
+        If Decimal.TryParse(JB1059.text, Nothing) = False Then
             JB1059.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -434,7 +434,7 @@ Partial Public Class JB524画
         End If
 
         JB1062.text = StrConv(JB1062.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1062.text) = False Then
+        If Decimal.TryParse(JB1062.text, Nothing) = False Then
             JB1062.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -445,7 +445,7 @@ Partial Public Class JB524画
         End If
 
         JB1063.text = StrConv(JB1063.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1063.text) = False Then
+        If Decimal.TryParse(JB1063.text, Nothing) = False Then
             JB1063.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -456,7 +456,7 @@ Partial Public Class JB524画
         End If
 
         JB1065.text = StrConv(JB1065.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1065.text) = False Then
+        If Decimal.TryParse(JB1065.text, Nothing) = False Then
             JB1065.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -467,7 +467,7 @@ Partial Public Class JB524画
         End If
 
         JB1066.text = StrConv(JB1066.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1066.text) = False Then
+        If Decimal.TryParse(JB1066.text, Nothing) = False Then
             JB1066.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -478,7 +478,7 @@ Partial Public Class JB524画
         End If
 
         JB1067.text = StrConv(JB1067.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1067.text) = False Then
+        If Decimal.TryParse(JB1067.text, Nothing) = False Then
             JB1067.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -489,7 +489,7 @@ Partial Public Class JB524画
         End If
 
         JB1068.text = StrConv(JB1068.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1068.text) = False Then
+        If Decimal.TryParse(JB1068.text, Nothing) = False Then
             JB1068.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -500,7 +500,7 @@ Partial Public Class JB524画
         End If
 
         JB1069.text = StrConv(JB1069.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1069.text) = False Then
+        If Decimal.TryParse(JB1069.text, Nothing) = False Then
             JB1069.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -511,7 +511,7 @@ Partial Public Class JB524画
         End If
 
         JB1072.text = StrConv(JB1072.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1072.text) = False Then
+        If Decimal.TryParse(JB1072.text, Nothing) = False Then
             JB1072.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -522,7 +522,7 @@ Partial Public Class JB524画
         End If
 
         JB1073.text = StrConv(JB1073.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1073.text) = False Then
+        If Decimal.TryParse(JB1073.text, Nothing) = False Then
             JB1073.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -533,7 +533,7 @@ Partial Public Class JB524画
         End If
 
         JB1075.text = StrConv(JB1075.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1075.text) = False Then
+        If Decimal.TryParse(JB1075.text, Nothing) = False Then
             JB1075.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -544,7 +544,7 @@ Partial Public Class JB524画
         End If
 
         JB1076.text = StrConv(JB1076.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1076.text) = False Then
+        If Decimal.TryParse(JB1076.text, Nothing) = False Then
             JB1076.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -555,7 +555,7 @@ Partial Public Class JB524画
         End If
 
         JB1077.text = StrConv(JB1077.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1077.text) = False Then
+        If Decimal.TryParse(JB1077.text, Nothing) = False Then
             JB1077.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -566,7 +566,7 @@ Partial Public Class JB524画
         End If
 
         JB1078.text = StrConv(JB1078.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1078.text) = False Then
+        If Decimal.TryParse(JB1078.text, Nothing) = False Then
             JB1078.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -577,7 +577,7 @@ Partial Public Class JB524画
         End If
 
         JB1079.text = StrConv(JB1079.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1079.text) = False Then
+        If Decimal.TryParse(JB1079.text, Nothing) = False Then
             JB1079.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -588,7 +588,7 @@ Partial Public Class JB524画
         End If
 
         JB1082.text = StrConv(JB1082.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1082.text) = False Then
+        If Decimal.TryParse(JB1082.text, Nothing) = False Then
             JB1082.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -599,7 +599,7 @@ Partial Public Class JB524画
         End If
 
         JB1083.text = StrConv(JB1083.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1083.text) = False Then
+        If Decimal.TryParse(JB1083.text, Nothing) = False Then
             JB1083.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -610,7 +610,7 @@ Partial Public Class JB524画
         End If
 
         JB1085.text = StrConv(JB1085.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1085.text) = False Then
+        If Decimal.TryParse(JB1085.text, Nothing) = False Then
             JB1085.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -621,7 +621,7 @@ Partial Public Class JB524画
         End If
 
         JB1086.text = StrConv(JB1086.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1086.text) = False Then
+        If Decimal.TryParse(JB1086.text, Nothing) = False Then
             JB1086.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -632,7 +632,7 @@ Partial Public Class JB524画
         End If
 
         JB1087.text = StrConv(JB1087.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1087.text) = False Then
+        If Decimal.TryParse(JB1087.text, Nothing) = False Then
             JB1087.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -643,7 +643,7 @@ Partial Public Class JB524画
         End If
 
         JB1088.text = StrConv(JB1088.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1088.text) = False Then
+        If Decimal.TryParse(JB1088.text, Nothing) = False Then
             JB1088.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -654,7 +654,7 @@ Partial Public Class JB524画
         End If
 
         JB1089.text = StrConv(JB1089.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1089.text) = False Then
+        If Decimal.TryParse(JB1089.text, Nothing) = False Then
             JB1089.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -665,7 +665,7 @@ Partial Public Class JB524画
         End If
 
         JB1092.text = StrConv(JB1092.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1092.text) = False Then
+        If Decimal.TryParse(JB1092.text, Nothing) = False Then
             JB1092.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -676,7 +676,7 @@ Partial Public Class JB524画
         End If
 
         JB1093.text = StrConv(JB1093.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1093.text) = False Then
+        If Decimal.TryParse(JB1093.text, Nothing) = False Then
             JB1093.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -687,7 +687,7 @@ Partial Public Class JB524画
         End If
 
         JB1095.text = StrConv(JB1095.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1095.text) = False Then
+        If Decimal.TryParse(JB1095.text, Nothing) = False Then
             JB1095.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -698,7 +698,7 @@ Partial Public Class JB524画
         End If
 
         JB1096.text = StrConv(JB1096.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1096.text) = False Then
+        If Decimal.TryParse(JB1096.text, Nothing) = False Then
             JB1096.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -709,7 +709,7 @@ Partial Public Class JB524画
         End If
 
         JB1097.text = StrConv(JB1097.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1097.text) = False Then
+        If Decimal.TryParse(JB1097.text, Nothing) = False Then
             JB1097.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -720,7 +720,7 @@ Partial Public Class JB524画
         End If
 
         JB1098.text = StrConv(JB1098.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1098.text) = False Then
+        If Decimal.TryParse(JB1098.text, Nothing) = False Then
             JB1098.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -731,7 +731,7 @@ Partial Public Class JB524画
         End If
 
         JB1099.text = StrConv(JB1099.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1099.text) = False Then
+        If Decimal.TryParse(JB1099.text, Nothing) = False Then
             JB1099.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -742,7 +742,7 @@ Partial Public Class JB524画
         End If
 
         JB1102.text = StrConv(JB1102.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1102.text) = False Then
+        If Decimal.TryParse(JB1102.text, Nothing) = False Then
             JB1102.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -753,7 +753,7 @@ Partial Public Class JB524画
         End If
 
         JB1103.text = StrConv(JB1103.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1103.text) = False Then
+        If Decimal.TryParse(JB1103.text, Nothing) = False Then
             JB1103.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -764,7 +764,7 @@ Partial Public Class JB524画
         End If
 
         JB1105.text = StrConv(JB1105.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1105.text) = False Then
+        If Decimal.TryParse(JB1105.text, Nothing) = False Then
             JB1105.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -775,7 +775,7 @@ Partial Public Class JB524画
         End If
 
         JB1106.text = StrConv(JB1106.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1106.text) = False Then
+        If Decimal.TryParse(JB1106.text, Nothing) = False Then
             JB1106.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -786,7 +786,7 @@ Partial Public Class JB524画
         End If
 
         JB1107.text = StrConv(JB1107.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1107.text) = False Then
+        If Decimal.TryParse(JB1107.text, Nothing) = False Then
             JB1107.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -797,7 +797,7 @@ Partial Public Class JB524画
         End If
 
         JB1108.text = StrConv(JB1108.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1108.text) = False Then
+        If Decimal.TryParse(JB1108.text, Nothing) = False Then
             JB1108.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -808,7 +808,7 @@ Partial Public Class JB524画
         End If
 
         JB1109.text = StrConv(JB1109.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1109.text) = False Then
+        If Decimal.TryParse(JB1109.text, Nothing) = False Then
             JB1109.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -819,7 +819,7 @@ Partial Public Class JB524画
         End If
 
         JB1112.text = StrConv(JB1112.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1112.text) = False Then
+        If Decimal.TryParse(JB1112.text, Nothing) = False Then
             JB1112.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -830,7 +830,7 @@ Partial Public Class JB524画
         End If
 
         JB1113.text = StrConv(JB1113.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1113.text) = False Then
+        If Decimal.TryParse(JB1113.text, Nothing) = False Then
             JB1113.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -841,7 +841,7 @@ Partial Public Class JB524画
         End If
 
         JB1115.text = StrConv(JB1115.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1115.text) = False Then
+        If Decimal.TryParse(JB1115.text, Nothing) = False Then
             JB1115.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -852,7 +852,7 @@ Partial Public Class JB524画
         End If
 
         JB1116.text = StrConv(JB1116.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1116.text) = False Then
+        If Decimal.TryParse(JB1116.text, Nothing) = False Then
             JB1116.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -863,7 +863,7 @@ Partial Public Class JB524画
         End If
 
         JB1117.text = StrConv(JB1117.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1117.text) = False Then
+        If Decimal.TryParse(JB1117.text, Nothing) = False Then
             JB1117.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -874,7 +874,7 @@ Partial Public Class JB524画
         End If
 
         JB1118.text = StrConv(JB1118.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1118.text) = False Then
+        If Decimal.TryParse(JB1118.text, Nothing) = False Then
             JB1118.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -885,7 +885,7 @@ Partial Public Class JB524画
         End If
 
         JB1119.text = StrConv(JB1119.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1119.text) = False Then
+        If Decimal.TryParse(JB1119.text, Nothing) = False Then
             JB1119.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -896,7 +896,7 @@ Partial Public Class JB524画
         End If
 
         JB1122.text = StrConv(JB1122.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1122.text) = False Then
+        If Decimal.TryParse(JB1122.text, Nothing) = False Then
             JB1122.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -907,7 +907,7 @@ Partial Public Class JB524画
         End If
 
         JB1123.text = StrConv(JB1123.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1123.text) = False Then
+        If Decimal.TryParse(JB1123.text, Nothing) = False Then
             JB1123.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -918,7 +918,7 @@ Partial Public Class JB524画
         End If
 
         JB1125.text = StrConv(JB1125.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1125.text) = False Then
+        If Decimal.TryParse(JB1125.text, Nothing) = False Then
             JB1125.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -929,7 +929,7 @@ Partial Public Class JB524画
         End If
 
         JB1126.text = StrConv(JB1126.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1126.text) = False Then
+        If Decimal.TryParse(JB1126.text, Nothing) = False Then
             JB1126.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -940,7 +940,7 @@ Partial Public Class JB524画
         End If
 
         JB1127.text = StrConv(JB1127.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1127.text) = False Then
+        If Decimal.TryParse(JB1127.text, Nothing) = False Then
             JB1127.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -951,7 +951,7 @@ Partial Public Class JB524画
         End If
 
         JB1128.text = StrConv(JB1128.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1128.text) = False Then
+        If Decimal.TryParse(JB1128.text, Nothing) = False Then
             JB1128.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -962,7 +962,7 @@ Partial Public Class JB524画
         End If
 
         JB1129.text = StrConv(JB1129.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1129.text) = False Then
+        If Decimal.TryParse(JB1129.text, Nothing) = False Then
             JB1129.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -973,7 +973,7 @@ Partial Public Class JB524画
         End If
 
         JB1132.text = StrConv(JB1132.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1132.text) = False Then
+        If Decimal.TryParse(JB1132.text, Nothing) = False Then
             JB1132.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -984,7 +984,7 @@ Partial Public Class JB524画
         End If
 
         JB1133.text = StrConv(JB1133.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1133.text) = False Then
+        If Decimal.TryParse(JB1133.text, Nothing) = False Then
             JB1133.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -995,7 +995,7 @@ Partial Public Class JB524画
         End If
 
         JB1135.text = StrConv(JB1135.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1135.text) = False Then
+        If Decimal.TryParse(JB1135.text, Nothing) = False Then
             JB1135.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -1006,7 +1006,7 @@ Partial Public Class JB524画
         End If
 
         JB1136.text = StrConv(JB1136.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1136.text) = False Then
+        If Decimal.TryParse(JB1136.text, Nothing) = False Then
             JB1136.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -1017,7 +1017,7 @@ Partial Public Class JB524画
         End If
 
         JB1137.text = StrConv(JB1137.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1137.text) = False Then
+        If Decimal.TryParse(JB1137.text, Nothing) = False Then
             JB1137.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -1028,7 +1028,7 @@ Partial Public Class JB524画
         End If
 
         JB1138.text = StrConv(JB1138.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1138.text) = False Then
+        If Decimal.TryParse(JB1138.text, Nothing) = False Then
             JB1138.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -1039,7 +1039,7 @@ Partial Public Class JB524画
         End If
 
         JB1139.text = StrConv(JB1139.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1139.text) = False Then
+        If Decimal.TryParse(JB1139.text, Nothing) = False Then
             JB1139.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -1050,7 +1050,7 @@ Partial Public Class JB524画
         End If
 
         JB1142.text = StrConv(JB1142.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1142.text) = False Then
+        If Decimal.TryParse(JB1142.text, Nothing) = False Then
             JB1142.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -1061,7 +1061,7 @@ Partial Public Class JB524画
         End If
 
         JB1143.text = StrConv(JB1143.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1143.text) = False Then
+        If Decimal.TryParse(JB1143.text, Nothing) = False Then
             JB1143.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -1072,7 +1072,7 @@ Partial Public Class JB524画
         End If
 
         JB1145.text = StrConv(JB1145.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1145.text) = False Then
+        If Decimal.TryParse(JB1145.text, Nothing) = False Then
             JB1145.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -1083,7 +1083,7 @@ Partial Public Class JB524画
         End If
 
         JB1146.text = StrConv(JB1146.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1146.text) = False Then
+        If Decimal.TryParse(JB1146.text, Nothing) = False Then
             JB1146.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -1094,7 +1094,7 @@ Partial Public Class JB524画
         End If
 
         JB1147.text = StrConv(JB1147.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1147.text) = False Then
+        If Decimal.TryParse(JB1147.text, Nothing) = False Then
             JB1147.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -1105,7 +1105,7 @@ Partial Public Class JB524画
         End If
 
         JB1148.text = StrConv(JB1148.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1148.text) = False Then
+        If Decimal.TryParse(JB1148.text, Nothing) = False Then
             JB1148.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -1116,7 +1116,7 @@ Partial Public Class JB524画
         End If
 
         JB1149.text = StrConv(JB1149.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1149.text) = False Then
+        If Decimal.TryParse(JB1149.text, Nothing) = False Then
             JB1149.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -1127,7 +1127,7 @@ Partial Public Class JB524画
         End If
 
         JB1152.text = StrConv(JB1152.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1152.text) = False Then
+        If Decimal.TryParse(JB1152.text, Nothing) = False Then
             JB1152.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -1138,7 +1138,7 @@ Partial Public Class JB524画
         End If
 
         JB1153.text = StrConv(JB1153.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1153.text) = False Then
+        If Decimal.TryParse(JB1153.text, Nothing) = False Then
             JB1153.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -1149,7 +1149,7 @@ Partial Public Class JB524画
         End If
 
         JB1155.text = StrConv(JB1155.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1155.text) = False Then
+        If Decimal.TryParse(JB1155.text, Nothing) = False Then
             JB1155.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -1160,7 +1160,7 @@ Partial Public Class JB524画
         End If
 
         JB1156.text = StrConv(JB1156.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1156.text) = False Then
+        If Decimal.TryParse(JB1156.text, Nothing) = False Then
             JB1156.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -1171,7 +1171,7 @@ Partial Public Class JB524画
         End If
 
         JB1157.text = StrConv(JB1157.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1157.text) = False Then
+        If Decimal.TryParse(JB1157.text, Nothing) = False Then
             JB1157.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -1182,7 +1182,7 @@ Partial Public Class JB524画
         End If
 
         JB1158.text = StrConv(JB1158.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1158.text) = False Then
+        If Decimal.TryParse(JB1158.text, Nothing) = False Then
             JB1158.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -1193,7 +1193,7 @@ Partial Public Class JB524画
         End If
 
         JB1159.text = StrConv(JB1159.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1159.text) = False Then
+        If Decimal.TryParse(JB1159.text, Nothing) = False Then
             JB1159.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -1204,7 +1204,7 @@ Partial Public Class JB524画
         End If
 
         JB1162.text = StrConv(JB1162.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1162.text) = False Then
+        If Decimal.TryParse(JB1162.text, Nothing) = False Then
             JB1162.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -1215,7 +1215,7 @@ Partial Public Class JB524画
         End If
 
         JB1163.text = StrConv(JB1163.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1163.text) = False Then
+        If Decimal.TryParse(JB1163.text, Nothing) = False Then
             JB1163.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -1226,7 +1226,7 @@ Partial Public Class JB524画
         End If
 
         JB1165.text = StrConv(JB1165.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1165.text) = False Then
+        If Decimal.TryParse(JB1165.text, Nothing) = False Then
             JB1165.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -1237,7 +1237,7 @@ Partial Public Class JB524画
         End If
 
         JB1166.text = StrConv(JB1166.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1166.text) = False Then
+        If Decimal.TryParse(JB1166.text, Nothing) = False Then
             JB1166.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -1248,7 +1248,7 @@ Partial Public Class JB524画
         End If
 
         JB1167.text = StrConv(JB1167.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1167.text) = False Then
+        If Decimal.TryParse(JB1167.text, Nothing) = False Then
             JB1167.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -1259,7 +1259,7 @@ Partial Public Class JB524画
         End If
 
         JB1168.text = StrConv(JB1168.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1168.text) = False Then
+        If Decimal.TryParse(JB1168.text, Nothing) = False Then
             JB1168.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -1270,7 +1270,7 @@ Partial Public Class JB524画
         End If
 
         JB1169.text = StrConv(JB1169.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1169.text) = False Then
+        If Decimal.TryParse(JB1169.text, Nothing) = False Then
             JB1169.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -1283,7 +1283,7 @@ Partial Public Class JB524画
         ' Row 17 is the last checked row. Its row total is JB1171, and its values feed the column
         ' totals in row 28.
         JB1172.text = StrConv(JB1172.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1172.text) = False Then
+        If Decimal.TryParse(JB1172.text, Nothing) = False Then
             JB1172.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -1294,7 +1294,7 @@ Partial Public Class JB524画
         End If
 
         JB1173.text = StrConv(JB1173.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1173.text) = False Then
+        If Decimal.TryParse(JB1173.text, Nothing) = False Then
             JB1173.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -1305,7 +1305,7 @@ Partial Public Class JB524画
         End If
 
         JB1175.text = StrConv(JB1175.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1175.text) = False Then
+        If Decimal.TryParse(JB1175.text, Nothing) = False Then
             JB1175.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -1316,7 +1316,7 @@ Partial Public Class JB524画
         End If
 
         JB1176.text = StrConv(JB1176.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1176.text) = False Then
+        If Decimal.TryParse(JB1176.text, Nothing) = False Then
             JB1176.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -1327,7 +1327,7 @@ Partial Public Class JB524画
         End If
 
         JB1177.text = StrConv(JB1177.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1177.text) = False Then
+        If Decimal.TryParse(JB1177.text, Nothing) = False Then
             JB1177.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -1338,7 +1338,7 @@ Partial Public Class JB524画
         End If
 
         JB1178.text = StrConv(JB1178.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1178.text) = False Then
+        If Decimal.TryParse(JB1178.text, Nothing) = False Then
             JB1178.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True
@@ -1352,7 +1352,7 @@ Partial Public Class JB524画
         ' The totals below depend on this, because they parse the text in the boxes, not the
         ' values as typed.
         JB1179.text = StrConv(JB1179.text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1179.text) = False Then
+        If Decimal.TryParse(JB1179.text, Nothing) = False Then
             JB1179.text = 0
             If blnErrFlg = False Then
                 blnErrFlg = True

@@ -18,11 +18,11 @@ Partial Public Class JB525画
 
         '半角変換⇒数字チェック
         JB1012.Text = StrConv(JB1012.Text, VbStrConv.Narrow)
-        ' Narrowing comes first, so IsNumeric and Decimal.Parse see half-width text. For example,
+        ' Narrowing comes first, so Decimal.TryParse and Decimal.Parse see half-width text. For example,
         ' "１，２３４" typed in full-width form arrives as "1,234". A leading sign and thousands
         ' separators are accepted, so an earlier formatted value such as "1,234,568" passes again.
-        If IsNumeric(JB1012.Text) = False Then
-            ' Anything IsNumeric rejects is replaced by 0, including an empty box. So a blank
+        If Decimal.TryParse(JB1012.Text, Nothing) = False Then
+            ' Anything Decimal.TryParse rejects is replaced by 0, including an empty box. So a blank
             ' field counts as an error and shows 0 afterwards, and the text that was typed is not
             ' kept. The Integer 0 becomes the string "0" only by implicit conversion, which needs
             ' Option Strict Off.
@@ -39,14 +39,14 @@ Partial Public Class JB525画
             ' fraction is rounded away in the text the user sees: 1234567.6 becomes "1,234,568".
             ' The group separator and group size come from the current culture. The number of #
             ' placeholders does not limit the length: 12345678901234567 still prints in full as
-            ' "12,345,678,901,234,567". IsNumeric and Decimal.Parse accept this output again. So
+            ' "12,345,678,901,234,567". Decimal.TryParse and Decimal.Parse accept this output again. So
             ' running the check a second time on the same page leaves a formatted value unchanged,
             ' and the totals below can parse it.
             JB1012.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1012.Text))
         End If
         '半角変換⇒数字チェック
         JB1013.Text = StrConv(JB1013.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1013.Text) = False Then
+        If Decimal.TryParse(JB1013.Text, Nothing) = False Then
             JB1013.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1013
         Else
@@ -54,7 +54,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1015.Text = StrConv(JB1015.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1015.Text) = False Then
+        If Decimal.TryParse(JB1015.Text, Nothing) = False Then
             JB1015.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1015
         Else
@@ -62,7 +62,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1016.Text = StrConv(JB1016.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1016.Text) = False Then
+        If Decimal.TryParse(JB1016.Text, Nothing) = False Then
             JB1016.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1016
         Else
@@ -70,7 +70,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1017.Text = StrConv(JB1017.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1017.Text) = False Then
+        If Decimal.TryParse(JB1017.Text, Nothing) = False Then
             JB1017.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1017
         Else
@@ -80,7 +80,7 @@ Partial Public Class JB525画
         JB1019.Text = StrConv(JB1019.Text, VbStrConv.Narrow)
         ' The x9 field of each row is checked and formatted like the others, but it is left out of
         ' the row total JB1011. It is only summed down the column into JB1289.
-        If IsNumeric(JB1019.Text) = False Then
+        If Decimal.TryParse(JB1019.Text, Nothing) = False Then
             JB1019.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1019
         Else
@@ -92,7 +92,7 @@ Partial Public Class JB525画
         ' digit gives the column, so JB1022 is row 2, column 2. Every row repeats the same six
         ' checks for columns 2, 3, 5, 6, 7 and 9. Column 1 holds the row total and is never typed
         ' into here.
-        If IsNumeric(JB1022.Text) = False Then
+        If Decimal.TryParse(JB1022.Text, Nothing) = False Then
             JB1022.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1022
         Else
@@ -100,7 +100,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1023.Text = StrConv(JB1023.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1023.Text) = False Then
+        If Decimal.TryParse(JB1023.Text, Nothing) = False Then
             JB1023.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1023
         Else
@@ -108,7 +108,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1025.Text = StrConv(JB1025.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1025.Text) = False Then
+        If Decimal.TryParse(JB1025.Text, Nothing) = False Then
             JB1025.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1025
         Else
@@ -116,7 +116,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1026.Text = StrConv(JB1026.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1026.Text) = False Then
+        If Decimal.TryParse(JB1026.Text, Nothing) = False Then
             JB1026.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1026
         Else
@@ -124,7 +124,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1027.Text = StrConv(JB1027.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1027.Text) = False Then
+        If Decimal.TryParse(JB1027.Text, Nothing) = False Then
             JB1027.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1027
         Else
@@ -132,7 +132,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1029.Text = StrConv(JB1029.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1029.Text) = False Then
+        If Decimal.TryParse(JB1029.Text, Nothing) = False Then
             JB1029.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1029
         Else
@@ -140,7 +140,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1032.Text = StrConv(JB1032.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1032.Text) = False Then
+        If Decimal.TryParse(JB1032.Text, Nothing) = False Then
             JB1032.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1032
         Else
@@ -148,7 +148,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1033.Text = StrConv(JB1033.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1033.Text) = False Then
+        If Decimal.TryParse(JB1033.Text, Nothing) = False Then
             JB1033.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1033
         Else
@@ -156,7 +156,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1035.Text = StrConv(JB1035.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1035.Text) = False Then
+        If Decimal.TryParse(JB1035.Text, Nothing) = False Then
             JB1035.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1035
         Else
@@ -164,7 +164,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1036.Text = StrConv(JB1036.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1036.Text) = False Then
+        If Decimal.TryParse(JB1036.Text, Nothing) = False Then
             JB1036.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1036
         Else
@@ -172,7 +172,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1037.Text = StrConv(JB1037.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1037.Text) = False Then
+        If Decimal.TryParse(JB1037.Text, Nothing) = False Then
             JB1037.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1037
         Else
@@ -180,7 +180,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1039.Text = StrConv(JB1039.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1039.Text) = False Then
+        If Decimal.TryParse(JB1039.Text, Nothing) = False Then
             JB1039.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1039
         Else
@@ -188,7 +188,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1042.Text = StrConv(JB1042.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1042.Text) = False Then
+        If Decimal.TryParse(JB1042.Text, Nothing) = False Then
             JB1042.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1042
         Else
@@ -196,7 +196,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1043.Text = StrConv(JB1043.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1043.Text) = False Then
+        If Decimal.TryParse(JB1043.Text, Nothing) = False Then
             JB1043.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1043
         Else
@@ -204,7 +204,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1045.Text = StrConv(JB1045.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1045.Text) = False Then
+        If Decimal.TryParse(JB1045.Text, Nothing) = False Then
             JB1045.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1045
         Else
@@ -212,7 +212,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1046.Text = StrConv(JB1046.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1046.Text) = False Then
+        If Decimal.TryParse(JB1046.Text, Nothing) = False Then
             JB1046.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1046
         Else
@@ -220,7 +220,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1047.Text = StrConv(JB1047.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1047.Text) = False Then
+        If Decimal.TryParse(JB1047.Text, Nothing) = False Then
             JB1047.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1047
         Else
@@ -228,7 +228,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1049.Text = StrConv(JB1049.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1049.Text) = False Then
+        If Decimal.TryParse(JB1049.Text, Nothing) = False Then
             JB1049.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1049
         Else
@@ -236,7 +236,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1052.Text = StrConv(JB1052.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1052.Text) = False Then
+        If Decimal.TryParse(JB1052.Text, Nothing) = False Then
             JB1052.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1052
         Else
@@ -244,7 +244,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1053.Text = StrConv(JB1053.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1053.Text) = False Then
+        If Decimal.TryParse(JB1053.Text, Nothing) = False Then
             JB1053.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1053
         Else
@@ -252,7 +252,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1055.Text = StrConv(JB1055.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1055.Text) = False Then
+        If Decimal.TryParse(JB1055.Text, Nothing) = False Then
             JB1055.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1055
         Else
@@ -260,7 +260,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1056.Text = StrConv(JB1056.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1056.Text) = False Then
+        If Decimal.TryParse(JB1056.Text, Nothing) = False Then
             JB1056.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1056
         Else
@@ -268,7 +268,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1057.Text = StrConv(JB1057.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1057.Text) = False Then
+        If Decimal.TryParse(JB1057.Text, Nothing) = False Then
             JB1057.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1057
         Else
@@ -276,7 +276,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1059.Text = StrConv(JB1059.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1059.Text) = False Then
+        If Decimal.TryParse(JB1059.Text, Nothing) = False Then
             JB1059.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1059
         Else
@@ -284,7 +284,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1062.Text = StrConv(JB1062.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1062.Text) = False Then
+        If Decimal.TryParse(JB1062.Text, Nothing) = False Then
             JB1062.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1062
         Else
@@ -292,7 +292,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1063.Text = StrConv(JB1063.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1063.Text) = False Then
+        If Decimal.TryParse(JB1063.Text, Nothing) = False Then
             JB1063.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1063
         Else
@@ -300,7 +300,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1065.Text = StrConv(JB1065.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1065.Text) = False Then
+        If Decimal.TryParse(JB1065.Text, Nothing) = False Then
             JB1065.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1065
         Else
@@ -308,7 +308,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1066.Text = StrConv(JB1066.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1066.Text) = False Then
+        If Decimal.TryParse(JB1066.Text, Nothing) = False Then
             JB1066.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1066
         Else
@@ -316,7 +316,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1067.Text = StrConv(JB1067.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1067.Text) = False Then
+        If Decimal.TryParse(JB1067.Text, Nothing) = False Then
             JB1067.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1067
         Else
@@ -324,7 +324,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1069.Text = StrConv(JB1069.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1069.Text) = False Then
+        If Decimal.TryParse(JB1069.Text, Nothing) = False Then
             JB1069.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1069
         Else
@@ -332,7 +332,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1072.Text = StrConv(JB1072.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1072.Text) = False Then
+        If Decimal.TryParse(JB1072.Text, Nothing) = False Then
             JB1072.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1072
         Else
@@ -340,7 +340,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1073.Text = StrConv(JB1073.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1073.Text) = False Then
+        If Decimal.TryParse(JB1073.Text, Nothing) = False Then
             JB1073.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1073
         Else
@@ -348,7 +348,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1075.Text = StrConv(JB1075.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1075.Text) = False Then
+        If Decimal.TryParse(JB1075.Text, Nothing) = False Then
             JB1075.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1075
         Else
@@ -356,7 +356,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1076.Text = StrConv(JB1076.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1076.Text) = False Then
+        If Decimal.TryParse(JB1076.Text, Nothing) = False Then
             JB1076.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1076
         Else
@@ -364,7 +364,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1077.Text = StrConv(JB1077.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1077.Text) = False Then
+        If Decimal.TryParse(JB1077.Text, Nothing) = False Then
             JB1077.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1077
         Else
@@ -372,7 +372,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1079.Text = StrConv(JB1079.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1079.Text) = False Then
+        If Decimal.TryParse(JB1079.Text, Nothing) = False Then
             JB1079.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1079
         Else
@@ -380,7 +380,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1082.Text = StrConv(JB1082.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1082.Text) = False Then
+        If Decimal.TryParse(JB1082.Text, Nothing) = False Then
             JB1082.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1082
         Else
@@ -388,7 +388,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1083.Text = StrConv(JB1083.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1083.Text) = False Then
+        If Decimal.TryParse(JB1083.Text, Nothing) = False Then
             JB1083.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1083
         Else
@@ -396,7 +396,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1085.Text = StrConv(JB1085.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1085.Text) = False Then
+        If Decimal.TryParse(JB1085.Text, Nothing) = False Then
             JB1085.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1085
         Else
@@ -404,7 +404,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1086.Text = StrConv(JB1086.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1086.Text) = False Then
+        If Decimal.TryParse(JB1086.Text, Nothing) = False Then
             JB1086.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1086
         Else
@@ -412,7 +412,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1087.Text = StrConv(JB1087.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1087.Text) = False Then
+        If Decimal.TryParse(JB1087.Text, Nothing) = False Then
             JB1087.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1087
         Else
@@ -420,7 +420,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1089.Text = StrConv(JB1089.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1089.Text) = False Then
+        If Decimal.TryParse(JB1089.Text, Nothing) = False Then
             JB1089.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1089
         Else
@@ -428,7 +428,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1092.Text = StrConv(JB1092.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1092.Text) = False Then
+        If Decimal.TryParse(JB1092.Text, Nothing) = False Then
             JB1092.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1092
         Else
@@ -436,7 +436,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1093.Text = StrConv(JB1093.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1093.Text) = False Then
+        If Decimal.TryParse(JB1093.Text, Nothing) = False Then
             JB1093.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1093
         Else
@@ -444,7 +444,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1095.Text = StrConv(JB1095.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1095.Text) = False Then
+        If Decimal.TryParse(JB1095.Text, Nothing) = False Then
             JB1095.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1095
         Else
@@ -452,7 +452,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1096.Text = StrConv(JB1096.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1096.Text) = False Then
+        If Decimal.TryParse(JB1096.Text, Nothing) = False Then
             JB1096.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1096
         Else
@@ -460,7 +460,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1097.Text = StrConv(JB1097.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1097.Text) = False Then
+        If Decimal.TryParse(JB1097.Text, Nothing) = False Then
             JB1097.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1097
         Else
@@ -468,7 +468,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1099.Text = StrConv(JB1099.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1099.Text) = False Then
+        If Decimal.TryParse(JB1099.Text, Nothing) = False Then
             JB1099.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1099
         Else
@@ -476,7 +476,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1102.Text = StrConv(JB1102.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1102.Text) = False Then
+        If Decimal.TryParse(JB1102.Text, Nothing) = False Then
             JB1102.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1102
         Else
@@ -484,7 +484,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1103.Text = StrConv(JB1103.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1103.Text) = False Then
+        If Decimal.TryParse(JB1103.Text, Nothing) = False Then
             JB1103.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1103
         Else
@@ -492,7 +492,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1105.Text = StrConv(JB1105.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1105.Text) = False Then
+        If Decimal.TryParse(JB1105.Text, Nothing) = False Then
             JB1105.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1105
         Else
@@ -500,7 +500,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1106.Text = StrConv(JB1106.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1106.Text) = False Then
+        If Decimal.TryParse(JB1106.Text, Nothing) = False Then
             JB1106.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1106
         Else
@@ -508,7 +508,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1107.Text = StrConv(JB1107.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1107.Text) = False Then
+        If Decimal.TryParse(JB1107.Text, Nothing) = False Then
             JB1107.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1107
         Else
@@ -516,7 +516,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1109.Text = StrConv(JB1109.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1109.Text) = False Then
+        If Decimal.TryParse(JB1109.Text, Nothing) = False Then
             JB1109.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1109
         Else
@@ -524,7 +524,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1112.Text = StrConv(JB1112.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1112.Text) = False Then
+        If Decimal.TryParse(JB1112.Text, Nothing) = False Then
             JB1112.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1112
         Else
@@ -532,7 +532,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1113.Text = StrConv(JB1113.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1113.Text) = False Then
+        If Decimal.TryParse(JB1113.Text, Nothing) = False Then
             JB1113.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1113
         Else
@@ -540,7 +540,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1115.Text = StrConv(JB1115.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1115.Text) = False Then
+        If Decimal.TryParse(JB1115.Text, Nothing) = False Then
             JB1115.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1115
         Else
@@ -548,7 +548,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1116.Text = StrConv(JB1116.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1116.Text) = False Then
+        If Decimal.TryParse(JB1116.Text, Nothing) = False Then
             JB1116.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1116
         Else
@@ -556,7 +556,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1117.Text = StrConv(JB1117.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1117.Text) = False Then
+        If Decimal.TryParse(JB1117.Text, Nothing) = False Then
             JB1117.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1117
         Else
@@ -564,7 +564,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1119.Text = StrConv(JB1119.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1119.Text) = False Then
+        If Decimal.TryParse(JB1119.Text, Nothing) = False Then
             JB1119.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1119
         Else
@@ -572,7 +572,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1122.Text = StrConv(JB1122.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1122.Text) = False Then
+        If Decimal.TryParse(JB1122.Text, Nothing) = False Then
             JB1122.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1122
         Else
@@ -580,7 +580,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1123.Text = StrConv(JB1123.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1123.Text) = False Then
+        If Decimal.TryParse(JB1123.Text, Nothing) = False Then
             JB1123.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1123
         Else
@@ -588,7 +588,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1125.Text = StrConv(JB1125.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1125.Text) = False Then
+        If Decimal.TryParse(JB1125.Text, Nothing) = False Then
             JB1125.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1125
         Else
@@ -596,7 +596,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1126.Text = StrConv(JB1126.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1126.Text) = False Then
+        If Decimal.TryParse(JB1126.Text, Nothing) = False Then
             JB1126.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1126
         Else
@@ -604,7 +604,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1127.Text = StrConv(JB1127.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1127.Text) = False Then
+        If Decimal.TryParse(JB1127.Text, Nothing) = False Then
             JB1127.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1127
         Else
@@ -612,7 +612,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1129.Text = StrConv(JB1129.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1129.Text) = False Then
+        If Decimal.TryParse(JB1129.Text, Nothing) = False Then
             JB1129.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1129
         Else
@@ -620,7 +620,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1132.Text = StrConv(JB1132.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1132.Text) = False Then
+        If Decimal.TryParse(JB1132.Text, Nothing) = False Then
             JB1132.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1132
         Else
@@ -628,7 +628,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1133.Text = StrConv(JB1133.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1133.Text) = False Then
+        If Decimal.TryParse(JB1133.Text, Nothing) = False Then
             JB1133.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1133
         Else
@@ -636,7 +636,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1135.Text = StrConv(JB1135.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1135.Text) = False Then
+        If Decimal.TryParse(JB1135.Text, Nothing) = False Then
             JB1135.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1135
         Else
@@ -644,7 +644,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1136.Text = StrConv(JB1136.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1136.Text) = False Then
+        If Decimal.TryParse(JB1136.Text, Nothing) = False Then
             JB1136.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1136
         Else
@@ -652,7 +652,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1137.Text = StrConv(JB1137.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1137.Text) = False Then
+        If Decimal.TryParse(JB1137.Text, Nothing) = False Then
             JB1137.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1137
         Else
@@ -660,7 +660,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1139.Text = StrConv(JB1139.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1139.Text) = False Then
+        If Decimal.TryParse(JB1139.Text, Nothing) = False Then
             JB1139.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1139
         Else
@@ -668,7 +668,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1142.Text = StrConv(JB1142.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1142.Text) = False Then
+        If Decimal.TryParse(JB1142.Text, Nothing) = False Then
             JB1142.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1142
         Else
@@ -676,7 +676,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1143.Text = StrConv(JB1143.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1143.Text) = False Then
+        If Decimal.TryParse(JB1143.Text, Nothing) = False Then
             JB1143.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1143
         Else
@@ -684,7 +684,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1145.Text = StrConv(JB1145.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1145.Text) = False Then
+        If Decimal.TryParse(JB1145.Text, Nothing) = False Then
             JB1145.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1145
         Else
@@ -692,7 +692,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1146.Text = StrConv(JB1146.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1146.Text) = False Then
+        If Decimal.TryParse(JB1146.Text, Nothing) = False Then
             JB1146.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1146
         Else
@@ -700,7 +700,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1147.Text = StrConv(JB1147.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1147.Text) = False Then
+        If Decimal.TryParse(JB1147.Text, Nothing) = False Then
             JB1147.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1147
         Else
@@ -708,7 +708,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1149.Text = StrConv(JB1149.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1149.Text) = False Then
+        If Decimal.TryParse(JB1149.Text, Nothing) = False Then
             JB1149.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1149
         Else
@@ -716,7 +716,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1152.Text = StrConv(JB1152.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1152.Text) = False Then
+        If Decimal.TryParse(JB1152.Text, Nothing) = False Then
             JB1152.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1152
         Else
@@ -724,7 +724,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1153.Text = StrConv(JB1153.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1153.Text) = False Then
+        If Decimal.TryParse(JB1153.Text, Nothing) = False Then
             JB1153.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1153
         Else
@@ -732,7 +732,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1155.Text = StrConv(JB1155.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1155.Text) = False Then
+        If Decimal.TryParse(JB1155.Text, Nothing) = False Then
             JB1155.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1155
         Else
@@ -740,7 +740,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1156.Text = StrConv(JB1156.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1156.Text) = False Then
+        If Decimal.TryParse(JB1156.Text, Nothing) = False Then
             JB1156.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1156
         Else
@@ -748,7 +748,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1157.Text = StrConv(JB1157.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1157.Text) = False Then
+        If Decimal.TryParse(JB1157.Text, Nothing) = False Then
             JB1157.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1157
         Else
@@ -756,7 +756,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1159.Text = StrConv(JB1159.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1159.Text) = False Then
+        If Decimal.TryParse(JB1159.Text, Nothing) = False Then
             JB1159.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1159
         Else
@@ -764,7 +764,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1162.Text = StrConv(JB1162.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1162.Text) = False Then
+        If Decimal.TryParse(JB1162.Text, Nothing) = False Then
             JB1162.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1162
         Else
@@ -772,7 +772,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1163.Text = StrConv(JB1163.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1163.Text) = False Then
+        If Decimal.TryParse(JB1163.Text, Nothing) = False Then
             JB1163.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1163
         Else
@@ -780,7 +780,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1165.Text = StrConv(JB1165.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1165.Text) = False Then
+        If Decimal.TryParse(JB1165.Text, Nothing) = False Then
             JB1165.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1165
         Else
@@ -788,7 +788,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1166.Text = StrConv(JB1166.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1166.Text) = False Then
+        If Decimal.TryParse(JB1166.Text, Nothing) = False Then
             JB1166.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1166
         Else
@@ -796,7 +796,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1167.Text = StrConv(JB1167.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1167.Text) = False Then
+        If Decimal.TryParse(JB1167.Text, Nothing) = False Then
             JB1167.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1167
         Else
@@ -804,7 +804,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1169.Text = StrConv(JB1169.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1169.Text) = False Then
+        If Decimal.TryParse(JB1169.Text, Nothing) = False Then
             JB1169.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1169
         Else
@@ -812,7 +812,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1172.Text = StrConv(JB1172.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1172.Text) = False Then
+        If Decimal.TryParse(JB1172.Text, Nothing) = False Then
             JB1172.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1172
         Else
@@ -820,7 +820,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1173.Text = StrConv(JB1173.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1173.Text) = False Then
+        If Decimal.TryParse(JB1173.Text, Nothing) = False Then
             JB1173.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1173
         Else
@@ -828,7 +828,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1175.Text = StrConv(JB1175.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1175.Text) = False Then
+        If Decimal.TryParse(JB1175.Text, Nothing) = False Then
             JB1175.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1175
         Else
@@ -836,7 +836,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1176.Text = StrConv(JB1176.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1176.Text) = False Then
+        If Decimal.TryParse(JB1176.Text, Nothing) = False Then
             JB1176.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1176
         Else
@@ -844,7 +844,7 @@ Partial Public Class JB525画
         End If
         '半角変換⇒数字チェック
         JB1177.Text = StrConv(JB1177.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1177.Text) = False Then
+        If Decimal.TryParse(JB1177.Text, Nothing) = False Then
             JB1177.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1177
         Else
@@ -855,7 +855,7 @@ Partial Public Class JB525画
         ' This is the last field checked. A new field needs its check added before the totals, and
         ' it must also be added to its row sum and its column sum. Otherwise it is validated and
         ' formatted but never counted.
-        If IsNumeric(JB1179.Text) = False Then
+        If Decimal.TryParse(JB1179.Text, Nothing) = False Then
             JB1179.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1179
         Else

@@ -20,7 +20,7 @@ Partial Public Class JB526画
         ' Stays Nothing when every field is valid. It is used only on the error branch, and by
         ' then the first failing field has always been assigned to it.
         Dim txtErrC As System.Web.UI.WebControls.TextBox = Nothing
-        ' Full-width digits are converted to half-width before IsNumeric, and the converted text
+        ' Full-width digits are converted to half-width before Decimal.TryParse, and the converted text
         ' is written back, so a valid full-width entry comes back half-width and formatted. The
         ' same sequence of convert, check, then reset or reformat repeats below for every input
         ' field. Fields are taken in row order and left to right within a row, and that order
@@ -29,7 +29,7 @@ Partial Public Class JB526画
         ' An empty or blank field is not numeric, so it counts as an error and can take focus like
         ' any other bad entry. Text with group separators passes, so a value already formatted by
         ' an earlier check is accepted again and keeps its value.
-        If IsNumeric(JB1012.text) = False Then
+        If Decimal.TryParse(JB1012.text, Nothing) = False Then
             ' Writing zero here keeps the Decimal.Parse calls in the totals below from throwing. A
             ' field left out of this check could leave text they cannot parse. The integer becomes
             ' the text "0" by implicit conversion, and the user's original entry is discarded.
@@ -49,7 +49,7 @@ Partial Public Class JB526画
             JB1012.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1012.Text))
         End If
         JB1013.Text = StrConv(JB1013.Text, vbNarrow)
-        If IsNumeric(JB1013.Text) = False Then
+        If Decimal.TryParse(JB1013.Text, Nothing) = False Then
             JB1013.Text = 0
             If blnError = False Then
                 blnError = True
@@ -59,7 +59,7 @@ Partial Public Class JB526画
             JB1013.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1013.Text))
         End If
         JB1015.Text = StrConv(JB1015.Text, vbNarrow)
-        If IsNumeric(JB1015.Text) = False Then
+        If Decimal.TryParse(JB1015.Text, Nothing) = False Then
             JB1015.Text = 0
             If blnError = False Then
                 blnError = True
@@ -69,7 +69,7 @@ Partial Public Class JB526画
             JB1015.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1015.Text))
         End If
         JB1016.Text = StrConv(JB1016.Text, vbNarrow)
-        If IsNumeric(JB1016.Text) = False Then
+        If Decimal.TryParse(JB1016.Text, Nothing) = False Then
             JB1016.Text = 0
             If blnError = False Then
                 blnError = True
@@ -79,7 +79,7 @@ Partial Public Class JB526画
             JB1016.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1016.Text))
         End If
         JB1017.Text = StrConv(JB1017.Text, vbNarrow)
-        If IsNumeric(JB1017.Text) = False Then
+        If Decimal.TryParse(JB1017.Text, Nothing) = False Then
             JB1017.Text = 0
             If blnError = False Then
                 blnError = True
@@ -89,7 +89,7 @@ Partial Public Class JB526画
             JB1017.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1017.Text))
         End If
         JB1019.Text = StrConv(JB1019.Text, vbNarrow)
-        If IsNumeric(JB1019.Text) = False Then
+        If Decimal.TryParse(JB1019.Text, Nothing) = False Then
             JB1019.Text = 0
             If blnError = False Then
                 blnError = True
@@ -99,7 +99,7 @@ Partial Public Class JB526画
             JB1019.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1019.Text))
         End If
         JB1022.Text = StrConv(JB1022.Text, vbNarrow)
-        If IsNumeric(JB1022.Text) = False Then
+        If Decimal.TryParse(JB1022.Text, Nothing) = False Then
             JB1022.Text = 0
             If blnError = False Then
                 blnError = True
@@ -109,7 +109,7 @@ Partial Public Class JB526画
             JB1022.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1022.Text))
         End If
         JB1023.Text = StrConv(JB1023.Text, vbNarrow)
-        If IsNumeric(JB1023.Text) = False Then
+        If Decimal.TryParse(JB1023.Text, Nothing) = False Then
             JB1023.Text = 0
             If blnError = False Then
                 blnError = True
@@ -119,7 +119,7 @@ Partial Public Class JB526画
             JB1023.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1023.Text))
         End If
         JB1025.Text = StrConv(JB1025.Text, vbNarrow)
-        If IsNumeric(JB1025.Text) = False Then
+        If Decimal.TryParse(JB1025.Text, Nothing) = False Then
             JB1025.Text = 0
             If blnError = False Then
                 blnError = True
@@ -129,7 +129,7 @@ Partial Public Class JB526画
             JB1025.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1025.Text))
         End If
         JB1026.Text = StrConv(JB1026.Text, vbNarrow)
-        If IsNumeric(JB1026.Text) = False Then
+        If Decimal.TryParse(JB1026.Text, Nothing) = False Then
             JB1026.Text = 0
             If blnError = False Then
                 blnError = True
@@ -139,7 +139,7 @@ Partial Public Class JB526画
             JB1026.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1026.Text))
         End If
         JB1027.Text = StrConv(JB1027.Text, vbNarrow)
-        If IsNumeric(JB1027.Text) = False Then
+        If Decimal.TryParse(JB1027.Text, Nothing) = False Then
             JB1027.Text = 0
             If blnError = False Then
                 blnError = True
@@ -149,7 +149,7 @@ Partial Public Class JB526画
             JB1027.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1027.Text))
         End If
         JB1029.Text = StrConv(JB1029.Text, vbNarrow)
-        If IsNumeric(JB1029.Text) = False Then
+        If Decimal.TryParse(JB1029.Text, Nothing) = False Then
             JB1029.Text = 0
             If blnError = False Then
                 blnError = True
@@ -159,7 +159,7 @@ Partial Public Class JB526画
             JB1029.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1029.Text))
         End If
         JB1032.Text = StrConv(JB1032.Text, vbNarrow)
-        If IsNumeric(JB1032.Text) = False Then
+        If Decimal.TryParse(JB1032.Text, Nothing) = False Then
             JB1032.Text = 0
             If blnError = False Then
                 blnError = True
@@ -169,7 +169,7 @@ Partial Public Class JB526画
             JB1032.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1032.Text))
         End If
         JB1033.Text = StrConv(JB1033.Text, vbNarrow)
-        If IsNumeric(JB1033.Text) = False Then
+        If Decimal.TryParse(JB1033.Text, Nothing) = False Then
             JB1033.Text = 0
             If blnError = False Then
                 blnError = True
@@ -179,7 +179,7 @@ Partial Public Class JB526画
             JB1033.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1033.Text))
         End If
         JB1035.Text = StrConv(JB1035.Text, vbNarrow)
-        If IsNumeric(JB1035.Text) = False Then
+        If Decimal.TryParse(JB1035.Text, Nothing) = False Then
             JB1035.Text = 0
             If blnError = False Then
                 blnError = True
@@ -189,7 +189,7 @@ Partial Public Class JB526画
             JB1035.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1035.Text))
         End If
         JB1036.Text = StrConv(JB1036.Text, vbNarrow)
-        If IsNumeric(JB1036.Text) = False Then
+        If Decimal.TryParse(JB1036.Text, Nothing) = False Then
             JB1036.Text = 0
             If blnError = False Then
                 blnError = True
@@ -199,7 +199,7 @@ Partial Public Class JB526画
             JB1036.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1036.Text))
         End If
         JB1037.Text = StrConv(JB1037.Text, vbNarrow)
-        If IsNumeric(JB1037.Text) = False Then
+        If Decimal.TryParse(JB1037.Text, Nothing) = False Then
             JB1037.Text = 0
             If blnError = False Then
                 blnError = True
@@ -209,7 +209,7 @@ Partial Public Class JB526画
             JB1037.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1037.Text))
         End If
         JB1039.Text = StrConv(JB1039.Text, vbNarrow)
-        If IsNumeric(JB1039.Text) = False Then
+        If Decimal.TryParse(JB1039.Text, Nothing) = False Then
             JB1039.Text = 0
             If blnError = False Then
                 blnError = True
@@ -219,7 +219,7 @@ Partial Public Class JB526画
             JB1039.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1039.Text))
         End If
         JB1042.Text = StrConv(JB1042.Text, vbNarrow)
-        If IsNumeric(JB1042.Text) = False Then
+        If Decimal.TryParse(JB1042.Text, Nothing) = False Then
             JB1042.Text = 0
             If blnError = False Then
                 blnError = True
@@ -229,7 +229,7 @@ Partial Public Class JB526画
             JB1042.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1042.Text))
         End If
         JB1043.Text = StrConv(JB1043.Text, vbNarrow)
-        If IsNumeric(JB1043.Text) = False Then
+        If Decimal.TryParse(JB1043.Text, Nothing) = False Then
             JB1043.Text = 0
             If blnError = False Then
                 blnError = True
@@ -239,7 +239,7 @@ Partial Public Class JB526画
             JB1043.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1043.Text))
         End If
         JB1045.Text = StrConv(JB1045.Text, vbNarrow)
-        If IsNumeric(JB1045.Text) = False Then
+        If Decimal.TryParse(JB1045.Text, Nothing) = False Then
             JB1045.Text = 0
             If blnError = False Then
                 blnError = True
@@ -249,7 +249,7 @@ Partial Public Class JB526画
             JB1045.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1045.Text))
         End If
         JB1046.Text = StrConv(JB1046.Text, vbNarrow)
-        If IsNumeric(JB1046.Text) = False Then
+        If Decimal.TryParse(JB1046.Text, Nothing) = False Then
             JB1046.Text = 0
             If blnError = False Then
                 blnError = True
@@ -259,7 +259,7 @@ Partial Public Class JB526画
             JB1046.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1046.Text))
         End If
         JB1047.Text = StrConv(JB1047.Text, vbNarrow)
-        If IsNumeric(JB1047.Text) = False Then
+        If Decimal.TryParse(JB1047.Text, Nothing) = False Then
             JB1047.Text = 0
             If blnError = False Then
                 blnError = True
@@ -269,7 +269,7 @@ Partial Public Class JB526画
             JB1047.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1047.Text))
         End If
         JB1049.Text = StrConv(JB1049.Text, vbNarrow)
-        If IsNumeric(JB1049.Text) = False Then
+        If Decimal.TryParse(JB1049.Text, Nothing) = False Then
             JB1049.Text = 0
             If blnError = False Then
                 blnError = True
@@ -279,7 +279,7 @@ Partial Public Class JB526画
             JB1049.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1049.Text))
         End If
         JB1052.Text = StrConv(JB1052.Text, vbNarrow)
-        If IsNumeric(JB1052.Text) = False Then
+        If Decimal.TryParse(JB1052.Text, Nothing) = False Then
             JB1052.Text = 0
             If blnError = False Then
                 blnError = True
@@ -289,7 +289,7 @@ Partial Public Class JB526画
             JB1052.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1052.Text))
         End If
         JB1053.Text = StrConv(JB1053.Text, vbNarrow)
-        If IsNumeric(JB1053.Text) = False Then
+        If Decimal.TryParse(JB1053.Text, Nothing) = False Then
             JB1053.Text = 0
             If blnError = False Then
                 blnError = True
@@ -299,7 +299,7 @@ Partial Public Class JB526画
             JB1053.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1053.Text))
         End If
         JB1055.Text = StrConv(JB1055.Text, vbNarrow)
-        If IsNumeric(JB1055.Text) = False Then
+        If Decimal.TryParse(JB1055.Text, Nothing) = False Then
             JB1055.Text = 0
             If blnError = False Then
                 blnError = True
@@ -309,7 +309,7 @@ Partial Public Class JB526画
             JB1055.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1055.Text))
         End If
         JB1056.Text = StrConv(JB1056.Text, vbNarrow)
-        If IsNumeric(JB1056.Text) = False Then
+        If Decimal.TryParse(JB1056.Text, Nothing) = False Then
             JB1056.Text = 0
             If blnError = False Then
                 blnError = True
@@ -319,7 +319,7 @@ Partial Public Class JB526画
             JB1056.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1056.Text))
         End If
         JB1057.Text = StrConv(JB1057.Text, vbNarrow)
-        If IsNumeric(JB1057.Text) = False Then
+        If Decimal.TryParse(JB1057.Text, Nothing) = False Then
             JB1057.Text = 0
             If blnError = False Then
                 blnError = True
@@ -329,7 +329,7 @@ Partial Public Class JB526画
             JB1057.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1057.Text))
         End If
         JB1059.Text = StrConv(JB1059.Text, vbNarrow)
-        If IsNumeric(JB1059.Text) = False Then
+        If Decimal.TryParse(JB1059.Text, Nothing) = False Then
             JB1059.Text = 0
             If blnError = False Then
                 blnError = True
@@ -339,7 +339,7 @@ Partial Public Class JB526画
             JB1059.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1059.Text))
         End If
         JB1062.Text = StrConv(JB1062.Text, vbNarrow)
-        If IsNumeric(JB1062.Text) = False Then
+        If Decimal.TryParse(JB1062.Text, Nothing) = False Then
             JB1062.Text = 0
             If blnError = False Then
                 blnError = True
@@ -349,7 +349,7 @@ Partial Public Class JB526画
             JB1062.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1062.Text))
         End If
         JB1063.Text = StrConv(JB1063.Text, vbNarrow)
-        If IsNumeric(JB1063.Text) = False Then
+        If Decimal.TryParse(JB1063.Text, Nothing) = False Then
             JB1063.Text = 0
             If blnError = False Then
                 blnError = True
@@ -359,7 +359,7 @@ Partial Public Class JB526画
             JB1063.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1063.Text))
         End If
         JB1065.Text = StrConv(JB1065.Text, vbNarrow)
-        If IsNumeric(JB1065.Text) = False Then
+        If Decimal.TryParse(JB1065.Text, Nothing) = False Then
             JB1065.Text = 0
             If blnError = False Then
                 blnError = True
@@ -369,7 +369,7 @@ Partial Public Class JB526画
             JB1065.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1065.Text))
         End If
         JB1066.Text = StrConv(JB1066.Text, vbNarrow)
-        If IsNumeric(JB1066.Text) = False Then
+        If Decimal.TryParse(JB1066.Text, Nothing) = False Then
             JB1066.Text = 0
             If blnError = False Then
                 blnError = True
@@ -379,7 +379,7 @@ Partial Public Class JB526画
             JB1066.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1066.Text))
         End If
         JB1067.Text = StrConv(JB1067.Text, vbNarrow)
-        If IsNumeric(JB1067.Text) = False Then
+        If Decimal.TryParse(JB1067.Text, Nothing) = False Then
             JB1067.Text = 0
             If blnError = False Then
                 blnError = True
@@ -389,7 +389,7 @@ Partial Public Class JB526画
             JB1067.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1067.Text))
         End If
         JB1069.Text = StrConv(JB1069.Text, vbNarrow)
-        If IsNumeric(JB1069.Text) = False Then
+        If Decimal.TryParse(JB1069.Text, Nothing) = False Then
             JB1069.Text = 0
             If blnError = False Then
                 blnError = True
@@ -399,7 +399,7 @@ Partial Public Class JB526画
             JB1069.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1069.Text))
         End If
         JB1072.Text = StrConv(JB1072.Text, vbNarrow)
-        If IsNumeric(JB1072.Text) = False Then
+        If Decimal.TryParse(JB1072.Text, Nothing) = False Then
             JB1072.Text = 0
             If blnError = False Then
                 blnError = True
@@ -409,7 +409,7 @@ Partial Public Class JB526画
             JB1072.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1072.Text))
         End If
         JB1073.Text = StrConv(JB1073.Text, vbNarrow)
-        If IsNumeric(JB1073.Text) = False Then
+        If Decimal.TryParse(JB1073.Text, Nothing) = False Then
             JB1073.Text = 0
             If blnError = False Then
                 blnError = True
@@ -419,7 +419,7 @@ Partial Public Class JB526画
             JB1073.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1073.Text))
         End If
         JB1075.Text = StrConv(JB1075.Text, vbNarrow)
-        If IsNumeric(JB1075.Text) = False Then
+        If Decimal.TryParse(JB1075.Text, Nothing) = False Then
             JB1075.Text = 0
             If blnError = False Then
                 blnError = True
@@ -429,7 +429,7 @@ Partial Public Class JB526画
             JB1075.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1075.Text))
         End If
         JB1076.Text = StrConv(JB1076.Text, vbNarrow)
-        If IsNumeric(JB1076.Text) = False Then
+        If Decimal.TryParse(JB1076.Text, Nothing) = False Then
             JB1076.Text = 0
             If blnError = False Then
                 blnError = True
@@ -439,7 +439,7 @@ Partial Public Class JB526画
             JB1076.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1076.Text))
         End If
         JB1077.Text = StrConv(JB1077.Text, vbNarrow)
-        If IsNumeric(JB1077.Text) = False Then
+        If Decimal.TryParse(JB1077.Text, Nothing) = False Then
             JB1077.Text = 0
             If blnError = False Then
                 blnError = True
@@ -449,7 +449,7 @@ Partial Public Class JB526画
             JB1077.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1077.Text))
         End If
         JB1079.Text = StrConv(JB1079.Text, vbNarrow)
-        If IsNumeric(JB1079.Text) = False Then
+        If Decimal.TryParse(JB1079.Text, Nothing) = False Then
             JB1079.Text = 0
             If blnError = False Then
                 blnError = True
@@ -459,7 +459,7 @@ Partial Public Class JB526画
             JB1079.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1079.Text))
         End If
         JB1082.Text = StrConv(JB1082.Text, vbNarrow)
-        If IsNumeric(JB1082.Text) = False Then
+        If Decimal.TryParse(JB1082.Text, Nothing) = False Then
             JB1082.Text = 0
             If blnError = False Then
                 blnError = True
@@ -469,7 +469,7 @@ Partial Public Class JB526画
             JB1082.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1082.Text))
         End If
         JB1083.Text = StrConv(JB1083.Text, vbNarrow)
-        If IsNumeric(JB1083.Text) = False Then
+        If Decimal.TryParse(JB1083.Text, Nothing) = False Then
             JB1083.Text = 0
             If blnError = False Then
                 blnError = True
@@ -479,7 +479,7 @@ Partial Public Class JB526画
             JB1083.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1083.Text))
         End If
         JB1085.Text = StrConv(JB1085.Text, vbNarrow)
-        If IsNumeric(JB1085.Text) = False Then
+        If Decimal.TryParse(JB1085.Text, Nothing) = False Then
             JB1085.Text = 0
             If blnError = False Then
                 blnError = True
@@ -489,7 +489,7 @@ Partial Public Class JB526画
             JB1085.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1085.Text))
         End If
         JB1086.Text = StrConv(JB1086.Text, vbNarrow)
-        If IsNumeric(JB1086.Text) = False Then
+        If Decimal.TryParse(JB1086.Text, Nothing) = False Then
             JB1086.Text = 0
             If blnError = False Then
                 blnError = True
@@ -499,7 +499,7 @@ Partial Public Class JB526画
             JB1086.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1086.Text))
         End If
         JB1087.Text = StrConv(JB1087.Text, vbNarrow)
-        If IsNumeric(JB1087.Text) = False Then
+        If Decimal.TryParse(JB1087.Text, Nothing) = False Then
             JB1087.Text = 0
             If blnError = False Then
                 blnError = True
@@ -509,7 +509,7 @@ Partial Public Class JB526画
             JB1087.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1087.Text))
         End If
         JB1089.Text = StrConv(JB1089.Text, vbNarrow)
-        If IsNumeric(JB1089.Text) = False Then
+        If Decimal.TryParse(JB1089.Text, Nothing) = False Then
             JB1089.Text = 0
             If blnError = False Then
                 blnError = True
@@ -519,7 +519,7 @@ Partial Public Class JB526画
             JB1089.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1089.Text))
         End If
         JB1092.Text = StrConv(JB1092.Text, vbNarrow)
-        If IsNumeric(JB1092.Text) = False Then
+        If Decimal.TryParse(JB1092.Text, Nothing) = False Then
             JB1092.Text = 0
             If blnError = False Then
                 blnError = True
@@ -529,7 +529,7 @@ Partial Public Class JB526画
             JB1092.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1092.Text))
         End If
         JB1093.Text = StrConv(JB1093.Text, vbNarrow)
-        If IsNumeric(JB1093.Text) = False Then
+        If Decimal.TryParse(JB1093.Text, Nothing) = False Then
             JB1093.Text = 0
             If blnError = False Then
                 blnError = True
@@ -539,7 +539,7 @@ Partial Public Class JB526画
             JB1093.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1093.Text))
         End If
         JB1095.Text = StrConv(JB1095.Text, vbNarrow)
-        If IsNumeric(JB1095.Text) = False Then
+        If Decimal.TryParse(JB1095.Text, Nothing) = False Then
             JB1095.Text = 0
             If blnError = False Then
                 blnError = True
@@ -549,7 +549,7 @@ Partial Public Class JB526画
             JB1095.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1095.Text))
         End If
         JB1096.Text = StrConv(JB1096.Text, vbNarrow)
-        If IsNumeric(JB1096.Text) = False Then
+        If Decimal.TryParse(JB1096.Text, Nothing) = False Then
             JB1096.Text = 0
             If blnError = False Then
                 blnError = True
@@ -559,7 +559,7 @@ Partial Public Class JB526画
             JB1096.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1096.Text))
         End If
         JB1097.Text = StrConv(JB1097.Text, vbNarrow)
-        If IsNumeric(JB1097.Text) = False Then
+        If Decimal.TryParse(JB1097.Text, Nothing) = False Then
             JB1097.Text = 0
             If blnError = False Then
                 blnError = True
@@ -569,7 +569,7 @@ Partial Public Class JB526画
             JB1097.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1097.Text))
         End If
         JB1099.Text = StrConv(JB1099.Text, vbNarrow)
-        If IsNumeric(JB1099.Text) = False Then
+        If Decimal.TryParse(JB1099.Text, Nothing) = False Then
             JB1099.Text = 0
             If blnError = False Then
                 blnError = True
@@ -579,7 +579,7 @@ Partial Public Class JB526画
             JB1099.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1099.Text))
         End If
         JB1102.Text = StrConv(JB1102.Text, vbNarrow)
-        If IsNumeric(JB1102.Text) = False Then
+        If Decimal.TryParse(JB1102.Text, Nothing) = False Then
             JB1102.Text = 0
             If blnError = False Then
                 blnError = True
@@ -589,7 +589,7 @@ Partial Public Class JB526画
             JB1102.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1102.Text))
         End If
         JB1103.Text = StrConv(JB1103.Text, vbNarrow)
-        If IsNumeric(JB1103.Text) = False Then
+        If Decimal.TryParse(JB1103.Text, Nothing) = False Then
             JB1103.Text = 0
             If blnError = False Then
                 blnError = True
@@ -599,7 +599,7 @@ Partial Public Class JB526画
             JB1103.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1103.Text))
         End If
         JB1105.Text = StrConv(JB1105.Text, vbNarrow)
-        If IsNumeric(JB1105.Text) = False Then
+        If Decimal.TryParse(JB1105.Text, Nothing) = False Then
             JB1105.Text = 0
             If blnError = False Then
                 blnError = True
@@ -609,7 +609,7 @@ Partial Public Class JB526画
             JB1105.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1105.Text))
         End If
         JB1106.Text = StrConv(JB1106.Text, vbNarrow)
-        If IsNumeric(JB1106.Text) = False Then
+        If Decimal.TryParse(JB1106.Text, Nothing) = False Then
             JB1106.Text = 0
             If blnError = False Then
                 blnError = True
@@ -619,7 +619,7 @@ Partial Public Class JB526画
             JB1106.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1106.Text))
         End If
         JB1107.Text = StrConv(JB1107.Text, vbNarrow)
-        If IsNumeric(JB1107.Text) = False Then
+        If Decimal.TryParse(JB1107.Text, Nothing) = False Then
             JB1107.Text = 0
             If blnError = False Then
                 blnError = True
@@ -629,7 +629,7 @@ Partial Public Class JB526画
             JB1107.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1107.Text))
         End If
         JB1109.Text = StrConv(JB1109.Text, vbNarrow)
-        If IsNumeric(JB1109.Text) = False Then
+        If Decimal.TryParse(JB1109.Text, Nothing) = False Then
             JB1109.Text = 0
             If blnError = False Then
                 blnError = True
@@ -639,7 +639,7 @@ Partial Public Class JB526画
             JB1109.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1109.Text))
         End If
         JB1112.Text = StrConv(JB1112.Text, vbNarrow)
-        If IsNumeric(JB1112.Text) = False Then
+        If Decimal.TryParse(JB1112.Text, Nothing) = False Then
             JB1112.Text = 0
             If blnError = False Then
                 blnError = True
@@ -649,7 +649,7 @@ Partial Public Class JB526画
             JB1112.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1112.Text))
         End If
         JB1113.Text = StrConv(JB1113.Text, vbNarrow)
-        If IsNumeric(JB1113.Text) = False Then
+        If Decimal.TryParse(JB1113.Text, Nothing) = False Then
             JB1113.Text = 0
             If blnError = False Then
                 blnError = True
@@ -659,7 +659,7 @@ Partial Public Class JB526画
             JB1113.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1113.Text))
         End If
         JB1115.Text = StrConv(JB1115.Text, vbNarrow)
-        If IsNumeric(JB1115.Text) = False Then
+        If Decimal.TryParse(JB1115.Text, Nothing) = False Then
             JB1115.Text = 0
             If blnError = False Then
                 blnError = True
@@ -669,7 +669,7 @@ Partial Public Class JB526画
             JB1115.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1115.Text))
         End If
         JB1116.Text = StrConv(JB1116.Text, vbNarrow)
-        If IsNumeric(JB1116.Text) = False Then
+        If Decimal.TryParse(JB1116.Text, Nothing) = False Then
             JB1116.Text = 0
             If blnError = False Then
                 blnError = True
@@ -679,7 +679,7 @@ Partial Public Class JB526画
             JB1116.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1116.Text))
         End If
         JB1117.Text = StrConv(JB1117.Text, vbNarrow)
-        If IsNumeric(JB1117.Text) = False Then
+        If Decimal.TryParse(JB1117.Text, Nothing) = False Then
             JB1117.Text = 0
             If blnError = False Then
                 blnError = True
@@ -689,7 +689,7 @@ Partial Public Class JB526画
             JB1117.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1117.Text))
         End If
         JB1119.Text = StrConv(JB1119.Text, vbNarrow)
-        If IsNumeric(JB1119.Text) = False Then
+        If Decimal.TryParse(JB1119.Text, Nothing) = False Then
             JB1119.Text = 0
             If blnError = False Then
                 blnError = True
@@ -699,7 +699,7 @@ Partial Public Class JB526画
             JB1119.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1119.Text))
         End If
         JB1122.Text = StrConv(JB1122.Text, vbNarrow)
-        If IsNumeric(JB1122.Text) = False Then
+        If Decimal.TryParse(JB1122.Text, Nothing) = False Then
             JB1122.Text = 0
             If blnError = False Then
                 blnError = True
@@ -709,7 +709,7 @@ Partial Public Class JB526画
             JB1122.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1122.Text))
         End If
         JB1123.Text = StrConv(JB1123.Text, vbNarrow)
-        If IsNumeric(JB1123.Text) = False Then
+        If Decimal.TryParse(JB1123.Text, Nothing) = False Then
             JB1123.Text = 0
             If blnError = False Then
                 blnError = True
@@ -719,7 +719,7 @@ Partial Public Class JB526画
             JB1123.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1123.Text))
         End If
         JB1125.Text = StrConv(JB1125.Text, vbNarrow)
-        If IsNumeric(JB1125.Text) = False Then
+        If Decimal.TryParse(JB1125.Text, Nothing) = False Then
             JB1125.Text = 0
             If blnError = False Then
                 blnError = True
@@ -729,7 +729,7 @@ Partial Public Class JB526画
             JB1125.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1125.Text))
         End If
         JB1126.Text = StrConv(JB1126.Text, vbNarrow)
-        If IsNumeric(JB1126.Text) = False Then
+        If Decimal.TryParse(JB1126.Text, Nothing) = False Then
             JB1126.Text = 0
             If blnError = False Then
                 blnError = True
@@ -739,7 +739,7 @@ Partial Public Class JB526画
             JB1126.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1126.Text))
         End If
         JB1127.Text = StrConv(JB1127.Text, vbNarrow)
-        If IsNumeric(JB1127.Text) = False Then
+        If Decimal.TryParse(JB1127.Text, Nothing) = False Then
             JB1127.Text = 0
             If blnError = False Then
                 blnError = True
@@ -749,7 +749,7 @@ Partial Public Class JB526画
             JB1127.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1127.Text))
         End If
         JB1129.Text = StrConv(JB1129.Text, vbNarrow)
-        If IsNumeric(JB1129.Text) = False Then
+        If Decimal.TryParse(JB1129.Text, Nothing) = False Then
             JB1129.Text = 0
             If blnError = False Then
                 blnError = True
@@ -759,7 +759,7 @@ Partial Public Class JB526画
             JB1129.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1129.Text))
         End If
         JB1132.Text = StrConv(JB1132.Text, vbNarrow)
-        If IsNumeric(JB1132.Text) = False Then
+        If Decimal.TryParse(JB1132.Text, Nothing) = False Then
             JB1132.Text = 0
             If blnError = False Then
                 blnError = True
@@ -769,7 +769,7 @@ Partial Public Class JB526画
             JB1132.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1132.Text))
         End If
         JB1133.Text = StrConv(JB1133.Text, vbNarrow)
-        If IsNumeric(JB1133.Text) = False Then
+        If Decimal.TryParse(JB1133.Text, Nothing) = False Then
             JB1133.Text = 0
             If blnError = False Then
                 blnError = True
@@ -779,7 +779,7 @@ Partial Public Class JB526画
             JB1133.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1133.Text))
         End If
         JB1135.Text = StrConv(JB1135.Text, vbNarrow)
-        If IsNumeric(JB1135.Text) = False Then
+        If Decimal.TryParse(JB1135.Text, Nothing) = False Then
             JB1135.Text = 0
             If blnError = False Then
                 blnError = True
@@ -789,7 +789,7 @@ Partial Public Class JB526画
             JB1135.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1135.Text))
         End If
         JB1136.Text = StrConv(JB1136.Text, vbNarrow)
-        If IsNumeric(JB1136.Text) = False Then
+        If Decimal.TryParse(JB1136.Text, Nothing) = False Then
             JB1136.Text = 0
             If blnError = False Then
                 blnError = True
@@ -799,7 +799,7 @@ Partial Public Class JB526画
             JB1136.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1136.Text))
         End If
         JB1137.Text = StrConv(JB1137.Text, vbNarrow)
-        If IsNumeric(JB1137.Text) = False Then
+        If Decimal.TryParse(JB1137.Text, Nothing) = False Then
             JB1137.Text = 0
             If blnError = False Then
                 blnError = True
@@ -809,7 +809,7 @@ Partial Public Class JB526画
             JB1137.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1137.Text))
         End If
         JB1139.Text = StrConv(JB1139.Text, vbNarrow)
-        If IsNumeric(JB1139.Text) = False Then
+        If Decimal.TryParse(JB1139.Text, Nothing) = False Then
             JB1139.Text = 0
             If blnError = False Then
                 blnError = True
@@ -819,7 +819,7 @@ Partial Public Class JB526画
             JB1139.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1139.Text))
         End If
         JB1142.Text = StrConv(JB1142.Text, vbNarrow)
-        If IsNumeric(JB1142.Text) = False Then
+        If Decimal.TryParse(JB1142.Text, Nothing) = False Then
             JB1142.Text = 0
             If blnError = False Then
                 blnError = True
@@ -829,7 +829,7 @@ Partial Public Class JB526画
             JB1142.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1142.Text))
         End If
         JB1143.Text = StrConv(JB1143.Text, vbNarrow)
-        If IsNumeric(JB1143.Text) = False Then
+        If Decimal.TryParse(JB1143.Text, Nothing) = False Then
             JB1143.Text = 0
             If blnError = False Then
                 blnError = True
@@ -839,7 +839,7 @@ Partial Public Class JB526画
             JB1143.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1143.Text))
         End If
         JB1145.Text = StrConv(JB1145.Text, vbNarrow)
-        If IsNumeric(JB1145.Text) = False Then
+        If Decimal.TryParse(JB1145.Text, Nothing) = False Then
             JB1145.Text = 0
             If blnError = False Then
                 blnError = True
@@ -849,7 +849,7 @@ Partial Public Class JB526画
             JB1145.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1145.Text))
         End If
         JB1146.Text = StrConv(JB1146.Text, vbNarrow)
-        If IsNumeric(JB1146.Text) = False Then
+        If Decimal.TryParse(JB1146.Text, Nothing) = False Then
             JB1146.Text = 0
             If blnError = False Then
                 blnError = True
@@ -859,7 +859,7 @@ Partial Public Class JB526画
             JB1146.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1146.Text))
         End If
         JB1147.Text = StrConv(JB1147.Text, vbNarrow)
-        If IsNumeric(JB1147.Text) = False Then
+        If Decimal.TryParse(JB1147.Text, Nothing) = False Then
             JB1147.Text = 0
             If blnError = False Then
                 blnError = True
@@ -869,7 +869,7 @@ Partial Public Class JB526画
             JB1147.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1147.Text))
         End If
         JB1149.Text = StrConv(JB1149.Text, vbNarrow)
-        If IsNumeric(JB1149.Text) = False Then
+        If Decimal.TryParse(JB1149.Text, Nothing) = False Then
             JB1149.Text = 0
             If blnError = False Then
                 blnError = True
@@ -879,7 +879,7 @@ Partial Public Class JB526画
             JB1149.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1149.Text))
         End If
         JB1152.Text = StrConv(JB1152.Text, vbNarrow)
-        If IsNumeric(JB1152.Text) = False Then
+        If Decimal.TryParse(JB1152.Text, Nothing) = False Then
             JB1152.Text = 0
             If blnError = False Then
                 blnError = True
@@ -889,7 +889,7 @@ Partial Public Class JB526画
             JB1152.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1152.Text))
         End If
         JB1153.Text = StrConv(JB1153.Text, vbNarrow)
-        If IsNumeric(JB1153.Text) = False Then
+        If Decimal.TryParse(JB1153.Text, Nothing) = False Then
             JB1153.Text = 0
             If blnError = False Then
                 blnError = True
@@ -899,7 +899,7 @@ Partial Public Class JB526画
             JB1153.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1153.Text))
         End If
         JB1155.Text = StrConv(JB1155.Text, vbNarrow)
-        If IsNumeric(JB1155.Text) = False Then
+        If Decimal.TryParse(JB1155.Text, Nothing) = False Then
             JB1155.Text = 0
             If blnError = False Then
                 blnError = True
@@ -909,7 +909,7 @@ Partial Public Class JB526画
             JB1155.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1155.Text))
         End If
         JB1156.Text = StrConv(JB1156.Text, vbNarrow)
-        If IsNumeric(JB1156.Text) = False Then
+        If Decimal.TryParse(JB1156.Text, Nothing) = False Then
             JB1156.Text = 0
             If blnError = False Then
                 blnError = True
@@ -919,7 +919,7 @@ Partial Public Class JB526画
             JB1156.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1156.Text))
         End If
         JB1157.Text = StrConv(JB1157.Text, vbNarrow)
-        If IsNumeric(JB1157.Text) = False Then
+        If Decimal.TryParse(JB1157.Text, Nothing) = False Then
             JB1157.Text = 0
             If blnError = False Then
                 blnError = True
@@ -929,7 +929,7 @@ Partial Public Class JB526画
             JB1157.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1157.Text))
         End If
         JB1159.Text = StrConv(JB1159.Text, vbNarrow)
-        If IsNumeric(JB1159.Text) = False Then
+        If Decimal.TryParse(JB1159.Text, Nothing) = False Then
             JB1159.Text = 0
             If blnError = False Then
                 blnError = True
@@ -939,7 +939,7 @@ Partial Public Class JB526画
             JB1159.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1159.Text))
         End If
         JB1162.Text = StrConv(JB1162.Text, vbNarrow)
-        If IsNumeric(JB1162.Text) = False Then
+        If Decimal.TryParse(JB1162.Text, Nothing) = False Then
             JB1162.Text = 0
             If blnError = False Then
                 blnError = True
@@ -949,7 +949,7 @@ Partial Public Class JB526画
             JB1162.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1162.Text))
         End If
         JB1163.Text = StrConv(JB1163.Text, vbNarrow)
-        If IsNumeric(JB1163.Text) = False Then
+        If Decimal.TryParse(JB1163.Text, Nothing) = False Then
             JB1163.Text = 0
             If blnError = False Then
                 blnError = True
@@ -959,7 +959,7 @@ Partial Public Class JB526画
             JB1163.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1163.Text))
         End If
         JB1165.Text = StrConv(JB1165.Text, vbNarrow)
-        If IsNumeric(JB1165.Text) = False Then
+        If Decimal.TryParse(JB1165.Text, Nothing) = False Then
             JB1165.Text = 0
             If blnError = False Then
                 blnError = True
@@ -969,7 +969,7 @@ Partial Public Class JB526画
             JB1165.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1165.Text))
         End If
         JB1166.Text = StrConv(JB1166.Text, vbNarrow)
-        If IsNumeric(JB1166.Text) = False Then
+        If Decimal.TryParse(JB1166.Text, Nothing) = False Then
             JB1166.Text = 0
             If blnError = False Then
                 blnError = True
@@ -979,7 +979,7 @@ Partial Public Class JB526画
             JB1166.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1166.Text))
         End If
         JB1167.Text = StrConv(JB1167.Text, vbNarrow)
-        If IsNumeric(JB1167.Text) = False Then
+        If Decimal.TryParse(JB1167.Text, Nothing) = False Then
             JB1167.Text = 0
             If blnError = False Then
                 blnError = True
@@ -989,7 +989,7 @@ Partial Public Class JB526画
             JB1167.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1167.Text))
         End If
         JB1169.Text = StrConv(JB1169.Text, vbNarrow)
-        If IsNumeric(JB1169.Text) = False Then
+        If Decimal.TryParse(JB1169.Text, Nothing) = False Then
             JB1169.Text = 0
             If blnError = False Then
                 blnError = True
@@ -999,7 +999,7 @@ Partial Public Class JB526画
             JB1169.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1169.Text))
         End If
         JB1172.Text = StrConv(JB1172.Text, vbNarrow)
-        If IsNumeric(JB1172.Text) = False Then
+        If Decimal.TryParse(JB1172.Text, Nothing) = False Then
             JB1172.Text = 0
             If blnError = False Then
                 blnError = True
@@ -1009,7 +1009,7 @@ Partial Public Class JB526画
             JB1172.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1172.Text))
         End If
         JB1173.Text = StrConv(JB1173.Text, vbNarrow)
-        If IsNumeric(JB1173.Text) = False Then
+        If Decimal.TryParse(JB1173.Text, Nothing) = False Then
             JB1173.Text = 0
             If blnError = False Then
                 blnError = True
@@ -1019,7 +1019,7 @@ Partial Public Class JB526画
             JB1173.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1173.Text))
         End If
         JB1175.Text = StrConv(JB1175.Text, vbNarrow)
-        If IsNumeric(JB1175.Text) = False Then
+        If Decimal.TryParse(JB1175.Text, Nothing) = False Then
             JB1175.Text = 0
             If blnError = False Then
                 blnError = True
@@ -1029,7 +1029,7 @@ Partial Public Class JB526画
             JB1175.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1175.Text))
         End If
         JB1176.Text = StrConv(JB1176.Text, vbNarrow)
-        If IsNumeric(JB1176.Text) = False Then
+        If Decimal.TryParse(JB1176.Text, Nothing) = False Then
             JB1176.Text = 0
             If blnError = False Then
                 blnError = True
@@ -1039,7 +1039,7 @@ Partial Public Class JB526画
             JB1176.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1176.Text))
         End If
         JB1177.Text = StrConv(JB1177.Text, vbNarrow)
-        If IsNumeric(JB1177.Text) = False Then
+        If Decimal.TryParse(JB1177.Text, Nothing) = False Then
             JB1177.Text = 0
             If blnError = False Then
                 blnError = True
@@ -1049,7 +1049,7 @@ Partial Public Class JB526画
             JB1177.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1177.Text))
         End If
         JB1179.Text = StrConv(JB1179.Text, vbNarrow)
-        If IsNumeric(JB1179.Text) = False Then
+        If Decimal.TryParse(JB1179.Text, Nothing) = False Then
             JB1179.Text = 0
             If blnError = False Then
                 blnError = True

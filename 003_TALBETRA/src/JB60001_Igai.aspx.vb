@@ -474,7 +474,7 @@ Public Class JB61画
         '全角を半角に変換
         JB0011.Text = StrConv(JB0011.Text, VbStrConv.Narrow, 0)
         '入力チェック（半角英数で入力されているかチェック）
-        If IsNumeric(JB0011.Text) = False Then
+        If Decimal.TryParse(JB0011.Text, Nothing) = False Then
             ' A bad entry is replaced by 0 so that the totals below still parse. Only the first
             ' bad box gets focus.
             JB0011.Text = 0
@@ -491,7 +491,7 @@ Public Class JB61画
         '全角を半角に変換
         JB0012.Text = StrConv(JB0012.Text, VbStrConv.Narrow, 0)
         '入力チェック（半角英数で入力されているかチェック）
-        If IsNumeric(JB0012.Text) = False Then
+        If Decimal.TryParse(JB0012.Text, Nothing) = False Then
             JB0012.Text = 0
             If f_error = False Then
                 f_error = True
@@ -503,7 +503,7 @@ Public Class JB61画
         '全角を半角に変換
         JB0013.Text = StrConv(JB0013.Text, VbStrConv.Narrow, 0)
         '入力チェック（半角英数で入力されているかチェック）
-        If IsNumeric(JB0013.Text) = False Then
+        If Decimal.TryParse(JB0013.Text, Nothing) = False Then
             JB0013.Text = 0
             If f_error = False Then
                 f_error = True
@@ -515,7 +515,7 @@ Public Class JB61画
         '全角を半角に変換
         JB0021.Text = StrConv(JB0021.Text, VbStrConv.Narrow, 0)
         '入力チェック（半角英数で入力されているかチェック）
-        If IsNumeric(JB0021.Text) = False Then
+        If Decimal.TryParse(JB0021.Text, Nothing) = False Then
             JB0021.Text = 0
             If f_error = False Then
                 f_error = True
@@ -527,7 +527,7 @@ Public Class JB61画
         '全角を半角に変換
         JB0022.Text = StrConv(JB0022.Text, VbStrConv.Narrow, 0)
         '入力チェック（半角英数で入力されているかチェック）
-        If IsNumeric(JB0022.Text) = False Then
+        If Decimal.TryParse(JB0022.Text, Nothing) = False Then
             JB0022.Text = 0
             If f_error = False Then
                 f_error = True
@@ -539,7 +539,7 @@ Public Class JB61画
         '全角を半角に変換
         JB0023.Text = StrConv(JB0023.Text, VbStrConv.Narrow, 0)
         '入力チェック（半角英数で入力されているかチェック）
-        If IsNumeric(JB0023.Text) = False Then
+        If Decimal.TryParse(JB0023.Text, Nothing) = False Then
             JB0023.Text = 0
             If f_error = False Then
                 f_error = True
@@ -551,7 +551,7 @@ Public Class JB61画
         '全角を半角に変換
         JB0024.Text = StrConv(JB0024.Text, VbStrConv.Narrow, 0)
         '入力チェック（半角英数で入力されているかチェック）
-        If IsNumeric(JB0024.Text) = False Then
+        If Decimal.TryParse(JB0024.Text, Nothing) = False Then
             JB0024.Text = 0
             If f_error = False Then
                 f_error = True
@@ -563,7 +563,7 @@ Public Class JB61画
         '全角を半角に変換
         JB0025.Text = StrConv(JB0025.Text, VbStrConv.Narrow, 0)
         '入力チェック（半角英数で入力されているかチェック）
-        If IsNumeric(JB0025.Text) = False Then
+        If Decimal.TryParse(JB0025.Text, Nothing) = False Then
             JB0025.Text = 0
             If f_error = False Then
                 f_error = True
@@ -575,7 +575,7 @@ Public Class JB61画
         '全角を半角に変換
         JB0026.Text = StrConv(JB0026.Text, VbStrConv.Narrow, 0)
         '入力チェック（半角英数で入力されているかチェック）
-        If IsNumeric(JB0026.Text) = False Then
+        If Decimal.TryParse(JB0026.Text, Nothing) = False Then
             JB0026.Text = 0
             If f_error = False Then
                 f_error = True
@@ -587,7 +587,7 @@ Public Class JB61画
         '全角を半角に変換
         JB0028.Text = StrConv(JB0028.Text, VbStrConv.Narrow, 0)
         '入力チェック（半角英数で入力されているかチェック）
-        If IsNumeric(JB0028.Text) = False Then
+        If Decimal.TryParse(JB0028.Text, Nothing) = False Then
             JB0028.Text = 0
             If f_error = False Then
                 f_error = True
@@ -599,7 +599,7 @@ Public Class JB61画
         '全角を半角に変換
         JB0043.Text = StrConv(JB0043.Text, VbStrConv.Narrow, 0)
         '入力チェック（半角英数で入力されているかチェック）
-        If IsNumeric(JB0043.Text) = False Then
+        If Decimal.TryParse(JB0043.Text, Nothing) = False Then
             JB0043.Text = 0
             If f_error = False Then
                 f_error = True
@@ -611,7 +611,7 @@ Public Class JB61画
         '全角を半角に変換
         JB0044.Text = StrConv(JB0044.Text, VbStrConv.Narrow, 0)
         '入力チェック（半角英数で入力されているかチェック）
-        If IsNumeric(JB0044.Text) = False Then
+        If Decimal.TryParse(JB0044.Text, Nothing) = False Then
             JB0044.Text = 0
             If f_error = False Then
                 f_error = True
@@ -623,7 +623,7 @@ Public Class JB61画
         '全角を半角に変換
         JB0045.Text = StrConv(JB0045.Text, VbStrConv.Narrow, 0)
         '入力チェック（半角英数で入力されているかチェック）
-        If IsNumeric(JB0045.Text) = False Then
+        If Decimal.TryParse(JB0045.Text, Nothing) = False Then
             JB0045.Text = 0
             If f_error = False Then
                 f_error = True
@@ -635,7 +635,7 @@ Public Class JB61画
         '全角を半角に変換
         JB0046.Text = StrConv(JB0046.Text, VbStrConv.Narrow, 0)
         '入力チェック（半角英数で入力されているかチェック）
-        If IsNumeric(JB0046.Text) = False Then
+        If Decimal.TryParse(JB0046.Text, Nothing) = False Then
             JB0046.Text = 0
             If f_error = False Then
                 f_error = True
@@ -647,7 +647,7 @@ Public Class JB61画
         '全角を半角に変換
         JB0047.Text = StrConv(JB0047.Text, VbStrConv.Narrow, 0)
         '入力チェック（半角英数で入力されているかチェック）
-        If IsNumeric(JB0047.Text) = False Then
+        If Decimal.TryParse(JB0047.Text, Nothing) = False Then
             JB0047.Text = 0
             If f_error = False Then
                 f_error = True
@@ -659,7 +659,7 @@ Public Class JB61画
         '全角を半角に変換
         JB0048.Text = StrConv(JB0048.Text, VbStrConv.Narrow, 0)
         '入力チェック（半角英数で入力されているかチェック）
-        If IsNumeric(JB0048.Text) = False Then
+        If Decimal.TryParse(JB0048.Text, Nothing) = False Then
             JB0048.Text = 0
             If f_error = False Then
                 f_error = True
@@ -671,7 +671,7 @@ Public Class JB61画
         '全角を半角に変換
         JB0051.Text = StrConv(JB0051.Text, VbStrConv.Narrow, 0)
         '入力チェック（半角英数で入力されているかチェック）
-        If IsNumeric(JB0051.Text) = False Then
+        If Decimal.TryParse(JB0051.Text, Nothing) = False Then
             JB0051.Text = 0
             If f_error = False Then
                 f_error = True
@@ -683,7 +683,7 @@ Public Class JB61画
         '全角を半角に変換
         JB0052.Text = StrConv(JB0052.Text, VbStrConv.Narrow, 0)
         '入力チェック（半角英数で入力されているかチェック）
-        If IsNumeric(JB0052.Text) = False Then
+        If Decimal.TryParse(JB0052.Text, Nothing) = False Then
             JB0052.Text = 0
             If f_error = False Then
                 f_error = True
@@ -695,7 +695,7 @@ Public Class JB61画
         '全角を半角に変換
         JB0053.Text = StrConv(JB0053.Text, VbStrConv.Narrow, 0)
         '入力チェック（半角英数で入力されているかチェック）
-        If IsNumeric(JB0053.Text) = False Then
+        If Decimal.TryParse(JB0053.Text, Nothing) = False Then
             JB0053.Text = 0
             If f_error = False Then
                 f_error = True
@@ -707,7 +707,7 @@ Public Class JB61画
         '全角を半角に変換
         JB0054.Text = StrConv(JB0054.Text, VbStrConv.Narrow, 0)
         '入力チェック（半角英数で入力されているかチェック）
-        If IsNumeric(JB0054.Text) = False Then
+        If Decimal.TryParse(JB0054.Text, Nothing) = False Then
             JB0054.Text = 0
             If f_error = False Then
                 f_error = True
@@ -719,7 +719,7 @@ Public Class JB61画
         '全角を半角に変換
         JB0055.Text = StrConv(JB0055.Text, VbStrConv.Narrow, 0)
         '入力チェック（半角英数で入力されているかチェック）
-        If IsNumeric(JB0055.Text) = False Then
+        If Decimal.TryParse(JB0055.Text, Nothing) = False Then
             JB0055.Text = 0
             If f_error = False Then
                 f_error = True
@@ -731,7 +731,7 @@ Public Class JB61画
         '全角を半角に変換
         JB0056.Text = StrConv(JB0056.Text, VbStrConv.Narrow, 0)
         '入力チェック（半角英数で入力されているかチェック）
-        If IsNumeric(JB0056.Text) = False Then
+        If Decimal.TryParse(JB0056.Text, Nothing) = False Then
             JB0056.Text = 0
             If f_error = False Then
                 f_error = True
@@ -743,7 +743,7 @@ Public Class JB61画
         '全角を半角に変換
         JB0057.Text = StrConv(JB0057.Text, VbStrConv.Narrow, 0)
         '入力チェック（半角英数で入力されているかチェック）
-        If IsNumeric(JB0057.Text) = False Then
+        If Decimal.TryParse(JB0057.Text, Nothing) = False Then
             JB0057.Text = 0
             If f_error = False Then
                 f_error = True
@@ -755,7 +755,7 @@ Public Class JB61画
         '全角を半角に変換
         JB0058.Text = StrConv(JB0058.Text, VbStrConv.Narrow, 0)
         '入力チェック（半角英数で入力されているかチェック）
-        If IsNumeric(JB0058.Text) = False Then
+        If Decimal.TryParse(JB0058.Text, Nothing) = False Then
             JB0058.Text = 0
             If f_error = False Then
                 f_error = True

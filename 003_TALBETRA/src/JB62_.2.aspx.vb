@@ -395,7 +395,7 @@ Partial Public Class JB62画
         Gamen_Check = False
 
         JB0014.Text = StrConv(JB0014.Text, vbNarrow)
-        If Not IsNumeric(JB0014.Text) Then
+        If Not Decimal.TryParse(JB0014.Text, Nothing) Then
             JB0014.Text = 0
             If bChk = False Then
                 bChk = True
@@ -407,7 +407,7 @@ Partial Public Class JB62画
 
 
         JB0015.Text = StrConv(JB0015.Text, vbNarrow)
-        If Not IsNumeric(JB0015.Text) Then
+        If Not Decimal.TryParse(JB0015.Text, Nothing) Then
             JB0015.Text = 0
             If bChk = False Then
                 bChk = True
@@ -418,7 +418,7 @@ Partial Public Class JB62画
         End If
 
         JB0016.Text = StrConv(JB0016.Text, vbNarrow)
-        If Not IsNumeric(JB0016.Text) Then
+        If Not Decimal.TryParse(JB0016.Text, Nothing) Then
             JB0016.Text = 0
             If bChk = False Then
                 bChk = True
@@ -430,7 +430,7 @@ Partial Public Class JB62画
 
 
         JB0021.Text = StrConv(JB0021.Text, vbNarrow)
-        If Not IsNumeric(JB0021.Text) Then
+        If Not Decimal.TryParse(JB0021.Text, Nothing) Then
             JB0021.Text = 0
             If bChk = False Then
                 bChk = True
@@ -441,7 +441,7 @@ Partial Public Class JB62画
         End If
 
         JB0022.Text = StrConv(JB0022.Text, vbNarrow)
-        If Not IsNumeric(JB0022.Text) Then
+        If Not Decimal.TryParse(JB0022.Text, Nothing) Then
             JB0022.Text = 0
             If bChk = False Then
                 bChk = True
@@ -452,7 +452,7 @@ Partial Public Class JB62画
         End If
 
         JB0024.Text = StrConv(JB0024.Text, vbNarrow)
-        If Not IsNumeric(JB0024.Text) Then
+        If Not Decimal.TryParse(JB0024.Text, Nothing) Then
             JB0024.Text = 0
             If bChk = False Then
                 bChk = True
@@ -463,7 +463,7 @@ Partial Public Class JB62画
         End If
 
         JB0025.Text = StrConv(JB0025.Text, vbNarrow)
-        If Not IsNumeric(JB0025.Text) Then
+        If Not Decimal.TryParse(JB0025.Text, Nothing) Then
             JB0025.Text = 0
             If bChk = False Then
                 bChk = True
@@ -474,7 +474,7 @@ Partial Public Class JB62画
         End If
 
         JB0026.Text = StrConv(JB0026.Text, vbNarrow)
-        If Not IsNumeric(JB0026.Text) Then
+        If Not Decimal.TryParse(JB0026.Text, Nothing) Then
             JB0026.Text = 0
             If bChk = False Then
                 bChk = True
@@ -485,7 +485,7 @@ Partial Public Class JB62画
         End If
 
         JB0073.Text = StrConv(JB0073.Text, vbNarrow)
-        If Not IsNumeric(JB0073.Text) Then
+        If Not Decimal.TryParse(JB0073.Text, Nothing) Then
             JB0073.Text = 0
             If bChk = False Then
                 bChk = True
@@ -496,7 +496,7 @@ Partial Public Class JB62画
         End If
 
         JB0074.Text = StrConv(JB0074.Text, vbNarrow)
-        If Not IsNumeric(JB0074.Text) Then
+        If Not Decimal.TryParse(JB0074.Text, Nothing) Then
             JB0074.Text = 0
             If bChk = False Then
                 bChk = True
@@ -507,7 +507,7 @@ Partial Public Class JB62画
         End If
 
         JB0075.Text = StrConv(JB0075.Text, vbNarrow)
-        If Not IsNumeric(JB0075.Text) Then
+        If Not Decimal.TryParse(JB0075.Text, Nothing) Then
             JB0075.Text = 0
             If bChk = False Then
                 bChk = True
@@ -519,7 +519,7 @@ Partial Public Class JB62画
 
 
         JB0081.Text = StrConv(JB0081.Text, vbNarrow)
-        If Not IsNumeric(JB0081.Text) Then
+        If Not Decimal.TryParse(JB0081.Text, Nothing) Then
             JB0081.Text = 0
             If bChk = False Then
                 bChk = True
@@ -530,7 +530,7 @@ Partial Public Class JB62画
         End If
 
         JB0083.Text = StrConv(JB0083.Text, vbNarrow)
-        If Not IsNumeric(JB0083.Text) Then
+        If Not Decimal.TryParse(JB0083.Text, Nothing) Then
             JB0083.Text = 0
             If bChk = False Then
                 bChk = True
@@ -541,7 +541,7 @@ Partial Public Class JB62画
         End If
 
         JB0084.Text = StrConv(JB0084.Text, vbNarrow)
-        If Not IsNumeric(JB0084.Text) Then
+        If Not Decimal.TryParse(JB0084.Text, Nothing) Then
             JB0084.Text = 0
             If bChk = False Then
                 bChk = True
@@ -553,7 +553,7 @@ Partial Public Class JB62画
 
 
         JB0085.Text = StrConv(JB0085.Text, vbNarrow)
-        If Not IsNumeric(JB0085.Text) Then
+        If Not Decimal.TryParse(JB0085.Text, Nothing) Then
             JB0085.Text = 0
             If bChk = False Then
                 bChk = True

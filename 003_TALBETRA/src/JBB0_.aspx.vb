@@ -466,9 +466,9 @@ Partial Public Class JBB0画
 
         'チェック
         JB0011.Text = StrConv(JB0011.Text, VbStrConv.Narrow, 0)
-        ' Full-width input is narrowed first, so full-width digits pass IsNumeric. An invalid
+        ' Full-width input is narrowed first, so full-width digits pass Decimal.TryParse. An invalid
         ' entry is replaced with 0, and only the first invalid box is remembered for focus.
-        If IsNumeric(JB0011.Text) = False Then
+        If Decimal.TryParse(JB0011.Text, Nothing) = False Then
             JB0011.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -481,7 +481,7 @@ Partial Public Class JBB0画
             JB0011.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0011.Text))
         End If
         JB0012.Text = StrConv(JB0012.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB0012.Text) = False Then
+        If Decimal.TryParse(JB0012.Text, Nothing) = False Then
             JB0012.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -491,7 +491,7 @@ Partial Public Class JBB0画
             JB0012.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0012.Text))
         End If
         JB0013.Text = StrConv(JB0013.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB0013.Text) = False Then
+        If Decimal.TryParse(JB0013.Text, Nothing) = False Then
             JB0013.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -501,7 +501,7 @@ Partial Public Class JBB0画
             JB0013.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0013.Text))
         End If
         JB0014.Text = StrConv(JB0014.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB0014.Text) = False Then
+        If Decimal.TryParse(JB0014.Text, Nothing) = False Then
             JB0014.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -512,7 +512,7 @@ Partial Public Class JBB0画
         End If
 
         JB0021.Text = StrConv(JB0021.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB0021.Text) = False Then
+        If Decimal.TryParse(JB0021.Text, Nothing) = False Then
             JB0021.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -522,7 +522,7 @@ Partial Public Class JBB0画
             JB0021.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0021.Text))
         End If
         JB0022.Text = StrConv(JB0022.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB0022.Text) = False Then
+        If Decimal.TryParse(JB0022.Text, Nothing) = False Then
             JB0022.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -532,7 +532,7 @@ Partial Public Class JBB0画
             JB0022.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0022.Text))
         End If
         JB0023.Text = StrConv(JB0023.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB0023.Text) = False Then
+        If Decimal.TryParse(JB0023.Text, Nothing) = False Then
             JB0023.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -542,7 +542,7 @@ Partial Public Class JBB0画
             JB0023.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0023.Text))
         End If
         JB0024.Text = StrConv(JB0024.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB0024.Text) = False Then
+        If Decimal.TryParse(JB0024.Text, Nothing) = False Then
             JB0024.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -553,7 +553,7 @@ Partial Public Class JBB0画
         End If
 
         JB0031.Text = StrConv(JB0031.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB0031.Text) = False Then
+        If Decimal.TryParse(JB0031.Text, Nothing) = False Then
             JB0031.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -563,7 +563,7 @@ Partial Public Class JBB0画
             JB0031.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0031.Text))
         End If
         JB0032.Text = StrConv(JB0032.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB0032.Text) = False Then
+        If Decimal.TryParse(JB0032.Text, Nothing) = False Then
             JB0032.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -573,7 +573,7 @@ Partial Public Class JBB0画
             JB0032.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0032.Text))
         End If
         JB0033.Text = StrConv(JB0033.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB0033.Text) = False Then
+        If Decimal.TryParse(JB0033.Text, Nothing) = False Then
             JB0033.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -583,7 +583,7 @@ Partial Public Class JBB0画
             JB0033.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0033.Text))
         End If
         JB0034.Text = StrConv(JB0034.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB0034.Text) = False Then
+        If Decimal.TryParse(JB0034.Text, Nothing) = False Then
             JB0034.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -594,7 +594,7 @@ Partial Public Class JBB0画
         End If
 
         JB0091.Text = StrConv(JB0091.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB0091.Text) = False Then
+        If Decimal.TryParse(JB0091.Text, Nothing) = False Then
             JB0091.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -604,7 +604,7 @@ Partial Public Class JBB0画
             JB0091.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0091.Text))
         End If
         JB0092.Text = StrConv(JB0092.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB0092.Text) = False Then
+        If Decimal.TryParse(JB0092.Text, Nothing) = False Then
             JB0092.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -614,7 +614,7 @@ Partial Public Class JBB0画
             JB0092.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0092.Text))
         End If
         JB0093.Text = StrConv(JB0093.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB0093.Text) = False Then
+        If Decimal.TryParse(JB0093.Text, Nothing) = False Then
             JB0093.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -624,7 +624,7 @@ Partial Public Class JBB0画
             JB0093.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0093.Text))
         End If
         JB0094.Text = StrConv(JB0094.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB0094.Text) = False Then
+        If Decimal.TryParse(JB0094.Text, Nothing) = False Then
             JB0094.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -635,7 +635,7 @@ Partial Public Class JBB0画
         End If
 
         JB0041.Text = StrConv(JB0041.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB0041.Text) = False Then
+        If Decimal.TryParse(JB0041.Text, Nothing) = False Then
             JB0041.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -645,7 +645,7 @@ Partial Public Class JBB0画
             JB0041.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0041.Text))
         End If
         JB0042.Text = StrConv(JB0042.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB0042.Text) = False Then
+        If Decimal.TryParse(JB0042.Text, Nothing) = False Then
             JB0042.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -655,7 +655,7 @@ Partial Public Class JBB0画
             JB0042.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0042.Text))
         End If
         JB0043.Text = StrConv(JB0043.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB0043.Text) = False Then
+        If Decimal.TryParse(JB0043.Text, Nothing) = False Then
             JB0043.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -665,7 +665,7 @@ Partial Public Class JBB0画
             JB0043.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0043.Text))
         End If
         JB0044.Text = StrConv(JB0044.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB0044.Text) = False Then
+        If Decimal.TryParse(JB0044.Text, Nothing) = False Then
             JB0044.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -676,7 +676,7 @@ Partial Public Class JBB0画
         End If
 
         JB0051.Text = StrConv(JB0051.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB0051.Text) = False Then
+        If Decimal.TryParse(JB0051.Text, Nothing) = False Then
             JB0051.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -686,7 +686,7 @@ Partial Public Class JBB0画
             JB0051.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0051.Text))
         End If
         JB0052.Text = StrConv(JB0052.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB0052.Text) = False Then
+        If Decimal.TryParse(JB0052.Text, Nothing) = False Then
             JB0052.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -696,7 +696,7 @@ Partial Public Class JBB0画
             JB0052.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0052.Text))
         End If
         JB0053.Text = StrConv(JB0053.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB0053.Text) = False Then
+        If Decimal.TryParse(JB0053.Text, Nothing) = False Then
             JB0053.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -706,7 +706,7 @@ Partial Public Class JBB0画
             JB0053.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0053.Text))
         End If
         JB0054.Text = StrConv(JB0054.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB0054.Text) = False Then
+        If Decimal.TryParse(JB0054.Text, Nothing) = False Then
             JB0054.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -717,7 +717,7 @@ Partial Public Class JBB0画
         End If
 
         JB0061.Text = StrConv(JB0061.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB0061.Text) = False Then
+        If Decimal.TryParse(JB0061.Text, Nothing) = False Then
             JB0061.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -727,7 +727,7 @@ Partial Public Class JBB0画
             JB0061.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0061.Text))
         End If
         JB0062.Text = StrConv(JB0062.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB0062.Text) = False Then
+        If Decimal.TryParse(JB0062.Text, Nothing) = False Then
             JB0062.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -737,7 +737,7 @@ Partial Public Class JBB0画
             JB0062.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0062.Text))
         End If
         JB0063.Text = StrConv(JB0063.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB0063.Text) = False Then
+        If Decimal.TryParse(JB0063.Text, Nothing) = False Then
             JB0063.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -747,7 +747,7 @@ Partial Public Class JBB0画
             JB0063.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0063.Text))
         End If
         JB0064.Text = StrConv(JB0064.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB0064.Text) = False Then
+        If Decimal.TryParse(JB0064.Text, Nothing) = False Then
             JB0064.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -758,7 +758,7 @@ Partial Public Class JBB0画
         End If
 
         JB0071.Text = StrConv(JB0071.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB0071.Text) = False Then
+        If Decimal.TryParse(JB0071.Text, Nothing) = False Then
             JB0071.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -768,7 +768,7 @@ Partial Public Class JBB0画
             JB0071.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0071.Text))
         End If
         JB0072.Text = StrConv(JB0072.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB0072.Text) = False Then
+        If Decimal.TryParse(JB0072.Text, Nothing) = False Then
             JB0072.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -778,7 +778,7 @@ Partial Public Class JBB0画
             JB0072.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0072.Text))
         End If
         JB0073.Text = StrConv(JB0073.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB0073.Text) = False Then
+        If Decimal.TryParse(JB0073.Text, Nothing) = False Then
             JB0073.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -788,7 +788,7 @@ Partial Public Class JBB0画
             JB0073.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0073.Text))
         End If
         JB0074.Text = StrConv(JB0074.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB0074.Text) = False Then
+        If Decimal.TryParse(JB0074.Text, Nothing) = False Then
             JB0074.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -799,7 +799,7 @@ Partial Public Class JBB0画
         End If
 
         JB0101.Text = StrConv(JB0101.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB0101.Text) = False Then
+        If Decimal.TryParse(JB0101.Text, Nothing) = False Then
             JB0101.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -809,7 +809,7 @@ Partial Public Class JBB0画
             JB0101.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0101.Text))
         End If
         JB0102.Text = StrConv(JB0102.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB0102.Text) = False Then
+        If Decimal.TryParse(JB0102.Text, Nothing) = False Then
             JB0102.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -819,7 +819,7 @@ Partial Public Class JBB0画
             JB0102.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0102.Text))
         End If
         JB0103.Text = StrConv(JB0103.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB0103.Text) = False Then
+        If Decimal.TryParse(JB0103.Text, Nothing) = False Then
             JB0103.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -829,7 +829,7 @@ Partial Public Class JBB0画
             JB0103.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0103.Text))
         End If
         JB0104.Text = StrConv(JB0104.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB0104.Text) = False Then
+        If Decimal.TryParse(JB0104.Text, Nothing) = False Then
             JB0104.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -840,7 +840,7 @@ Partial Public Class JBB0画
         End If
 
         JB0081.Text = StrConv(JB0081.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB0081.Text) = False Then
+        If Decimal.TryParse(JB0081.Text, Nothing) = False Then
             JB0081.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -850,7 +850,7 @@ Partial Public Class JBB0画
             JB0081.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0081.Text))
         End If
         JB0082.Text = StrConv(JB0082.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB0082.Text) = False Then
+        If Decimal.TryParse(JB0082.Text, Nothing) = False Then
             JB0082.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -860,7 +860,7 @@ Partial Public Class JBB0画
             JB0082.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0082.Text))
         End If
         JB0083.Text = StrConv(JB0083.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB0083.Text) = False Then
+        If Decimal.TryParse(JB0083.Text, Nothing) = False Then
             JB0083.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -870,7 +870,7 @@ Partial Public Class JBB0画
             JB0083.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0083.Text))
         End If
         JB0084.Text = StrConv(JB0084.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB0084.Text) = False Then
+        If Decimal.TryParse(JB0084.Text, Nothing) = False Then
             JB0084.Text = 0
             If blnERR = False Then
                 blnERR = True

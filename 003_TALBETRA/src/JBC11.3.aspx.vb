@@ -29,8 +29,8 @@ Partial Public Class JBC11画
         ' Each box repeats the same steps: narrow, test, reset or reformat, remember the first
         ' failure. A new input box needs its own block here. If it feeds a total, it also needs a
         ' term in the calculations below, because those read every box with Decimal.Parse.
-        If IsNumeric(JB1011.Text) = False Then
-            ' An empty box also fails IsNumeric, so a blank entry becomes "0" and is reported like
+        If Decimal.TryParse(JB1011.Text, Nothing) = False Then
+            ' An empty box also fails Decimal.TryParse, so a blank entry becomes "0" and is reported like
             ' any other bad value. The Integer 0 is converted implicitly to the text "0", which
             ' the Decimal.Parse calls further down can read.
             JB1011.Text = 0
@@ -55,7 +55,7 @@ Partial Public Class JBC11画
 
         End If
         JB1012.Text = StrConv(JB1012.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1012.Text) = False Then
+        If Decimal.TryParse(JB1012.Text, Nothing) = False Then
             JB1012.Text = 0
             If first = False Then
                 first = True
@@ -66,7 +66,7 @@ Partial Public Class JBC11画
 
         End If
         JB1016.Text = StrConv(JB1016.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1016.Text) = False Then
+        If Decimal.TryParse(JB1016.Text, Nothing) = False Then
             JB1016.Text = 0
             If first = False Then
                 first = True
@@ -77,7 +77,7 @@ Partial Public Class JBC11画
 
         End If
         JB1021.Text = StrConv(JB1021.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1021.Text) = False Then
+        If Decimal.TryParse(JB1021.Text, Nothing) = False Then
             JB1021.Text = 0
             If first = False Then
                 first = True
@@ -88,7 +88,7 @@ Partial Public Class JBC11画
 
         End If
         JB1022.Text = StrConv(JB1022.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1022.Text) = False Then
+        If Decimal.TryParse(JB1022.Text, Nothing) = False Then
             JB1022.Text = 0
             If first = False Then
                 first = True
@@ -99,7 +99,7 @@ Partial Public Class JBC11画
 
         End If
         JB1026.Text = StrConv(JB1026.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1026.Text) = False Then
+        If Decimal.TryParse(JB1026.Text, Nothing) = False Then
             JB1026.Text = 0
             If first = False Then
                 first = True
@@ -112,7 +112,7 @@ Partial Public Class JBC11画
         ' Row 03 has no column-1 box. Only 1032 and 1036 are entered, and 1033 is derived from
         ' them alone.
         JB1032.Text = StrConv(JB1032.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1032.Text) = False Then
+        If Decimal.TryParse(JB1032.Text, Nothing) = False Then
             JB1032.Text = 0
             If first = False Then
                 first = True
@@ -123,7 +123,7 @@ Partial Public Class JBC11画
 
         End If
         JB1036.Text = StrConv(JB1036.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1036.Text) = False Then
+        If Decimal.TryParse(JB1036.Text, Nothing) = False Then
             JB1036.Text = 0
             If first = False Then
                 first = True
@@ -134,7 +134,7 @@ Partial Public Class JBC11画
 
         End If
         JB1041.Text = StrConv(JB1041.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1041.Text) = False Then
+        If Decimal.TryParse(JB1041.Text, Nothing) = False Then
             JB1041.Text = 0
             If first = False Then
                 first = True
@@ -145,7 +145,7 @@ Partial Public Class JBC11画
 
         End If
         JB1042.Text = StrConv(JB1042.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1042.Text) = False Then
+        If Decimal.TryParse(JB1042.Text, Nothing) = False Then
             JB1042.Text = 0
             If first = False Then
                 first = True
@@ -156,7 +156,7 @@ Partial Public Class JBC11画
 
         End If
         JB1046.Text = StrConv(JB1046.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1046.Text) = False Then
+        If Decimal.TryParse(JB1046.Text, Nothing) = False Then
             JB1046.Text = 0
             If first = False Then
                 first = True
@@ -169,7 +169,7 @@ Partial Public Class JBC11画
         ' The 110x to 113x rows are checked between 104x and 105x. Together with those two rows
         ' they feed the 106x subtotals of section 1.
         JB1101.Text = StrConv(JB1101.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1101.Text) = False Then
+        If Decimal.TryParse(JB1101.Text, Nothing) = False Then
             JB1101.Text = 0
             If first = False Then
                 first = True
@@ -180,7 +180,7 @@ Partial Public Class JBC11画
 
         End If
         JB1102.Text = StrConv(JB1102.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1102.Text) = False Then
+        If Decimal.TryParse(JB1102.Text, Nothing) = False Then
             JB1102.Text = 0
             If first = False Then
                 first = True
@@ -191,7 +191,7 @@ Partial Public Class JBC11画
 
         End If
         JB1106.Text = StrConv(JB1106.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1106.Text) = False Then
+        If Decimal.TryParse(JB1106.Text, Nothing) = False Then
             JB1106.Text = 0
             If first = False Then
                 first = True
@@ -202,7 +202,7 @@ Partial Public Class JBC11画
 
         End If
         JB1111.Text = StrConv(JB1111.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1111.Text) = False Then
+        If Decimal.TryParse(JB1111.Text, Nothing) = False Then
             JB1111.Text = 0
             If first = False Then
                 first = True
@@ -213,7 +213,7 @@ Partial Public Class JBC11画
 
         End If
         JB1112.Text = StrConv(JB1112.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1112.Text) = False Then
+        If Decimal.TryParse(JB1112.Text, Nothing) = False Then
             JB1112.Text = 0
             If first = False Then
                 first = True
@@ -224,7 +224,7 @@ Partial Public Class JBC11画
 
         End If
         JB1116.Text = StrConv(JB1116.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1116.Text) = False Then
+        If Decimal.TryParse(JB1116.Text, Nothing) = False Then
             JB1116.Text = 0
             If first = False Then
                 first = True
@@ -235,7 +235,7 @@ Partial Public Class JBC11画
 
         End If
         JB1121.Text = StrConv(JB1121.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1121.Text) = False Then
+        If Decimal.TryParse(JB1121.Text, Nothing) = False Then
             JB1121.Text = 0
             If first = False Then
                 first = True
@@ -246,7 +246,7 @@ Partial Public Class JBC11画
 
         End If
         JB1122.Text = StrConv(JB1122.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1122.Text) = False Then
+        If Decimal.TryParse(JB1122.Text, Nothing) = False Then
             JB1122.Text = 0
             If first = False Then
                 first = True
@@ -257,7 +257,7 @@ Partial Public Class JBC11画
 
         End If
         JB1126.Text = StrConv(JB1126.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1126.Text) = False Then
+        If Decimal.TryParse(JB1126.Text, Nothing) = False Then
             JB1126.Text = 0
             If first = False Then
                 first = True
@@ -268,7 +268,7 @@ Partial Public Class JBC11画
 
         End If
         JB1131.Text = StrConv(JB1131.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1131.Text) = False Then
+        If Decimal.TryParse(JB1131.Text, Nothing) = False Then
             JB1131.Text = 0
             If first = False Then
                 first = True
@@ -279,7 +279,7 @@ Partial Public Class JBC11画
 
         End If
         JB1132.Text = StrConv(JB1132.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1132.Text) = False Then
+        If Decimal.TryParse(JB1132.Text, Nothing) = False Then
             JB1132.Text = 0
             If first = False Then
                 first = True
@@ -290,7 +290,7 @@ Partial Public Class JBC11画
 
         End If
         JB1136.Text = StrConv(JB1136.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1136.Text) = False Then
+        If Decimal.TryParse(JB1136.Text, Nothing) = False Then
             JB1136.Text = 0
             If first = False Then
                 first = True
@@ -303,7 +303,7 @@ Partial Public Class JBC11画
         ' Row 105x is the last of the six rows summed into 106x. It is checked here, after 113x,
         ' so it is a later focus candidate than those rows.
         JB1051.Text = StrConv(JB1051.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1051.Text) = False Then
+        If Decimal.TryParse(JB1051.Text, Nothing) = False Then
             JB1051.Text = 0
             If first = False Then
                 first = True
@@ -314,7 +314,7 @@ Partial Public Class JBC11画
 
         End If
         JB1052.Text = StrConv(JB1052.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1052.Text) = False Then
+        If Decimal.TryParse(JB1052.Text, Nothing) = False Then
             JB1052.Text = 0
             If first = False Then
                 first = True
@@ -325,7 +325,7 @@ Partial Public Class JBC11画
 
         End If
         JB1056.Text = StrConv(JB1056.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1056.Text) = False Then
+        If Decimal.TryParse(JB1056.Text, Nothing) = False Then
             JB1056.Text = 0
             If first = False Then
                 first = True
@@ -338,7 +338,7 @@ Partial Public Class JBC11画
         ' Row 108x is the last typed row of section 1. It has its own difference 1083 and goes
         ' straight into the 109x totals next to row 01 and row 06.
         JB1081.Text = StrConv(JB1081.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1081.Text) = False Then
+        If Decimal.TryParse(JB1081.Text, Nothing) = False Then
             JB1081.Text = 0
             If first = False Then
                 first = True
@@ -349,7 +349,7 @@ Partial Public Class JBC11画
 
         End If
         JB1082.Text = StrConv(JB1082.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1082.Text) = False Then
+        If Decimal.TryParse(JB1082.Text, Nothing) = False Then
             JB1082.Text = 0
             If first = False Then
                 first = True
@@ -360,7 +360,7 @@ Partial Public Class JBC11画
 
         End If
         JB1086.Text = StrConv(JB1086.Text, VbStrConv.Narrow)
-        If IsNumeric(JB1086.Text) = False Then
+        If Decimal.TryParse(JB1086.Text, Nothing) = False Then
             JB1086.Text = 0
             If first = False Then
                 first = True
@@ -374,7 +374,7 @@ Partial Public Class JBC11画
         ' directly, such as 6061, 6062 and 6066, where section 1 computes 106x. Sections 2, 7, 3,
         ' 5 and 4 repeat this layout with only the leading digit changed.
         JB6011.Text = StrConv(JB6011.Text, VbStrConv.Narrow)
-        If IsNumeric(JB6011.Text) = False Then
+        If Decimal.TryParse(JB6011.Text, Nothing) = False Then
             JB6011.Text = 0
             If first = False Then
                 first = True
@@ -385,7 +385,7 @@ Partial Public Class JBC11画
 
         End If
         JB6012.Text = StrConv(JB6012.Text, VbStrConv.Narrow)
-        If IsNumeric(JB6012.Text) = False Then
+        If Decimal.TryParse(JB6012.Text, Nothing) = False Then
             JB6012.Text = 0
             If first = False Then
                 first = True
@@ -396,7 +396,7 @@ Partial Public Class JBC11画
 
         End If
         JB6016.Text = StrConv(JB6016.Text, VbStrConv.Narrow)
-        If IsNumeric(JB6016.Text) = False Then
+        If Decimal.TryParse(JB6016.Text, Nothing) = False Then
             JB6016.Text = 0
             If first = False Then
                 first = True
@@ -407,7 +407,7 @@ Partial Public Class JBC11画
 
         End If
         JB6021.Text = StrConv(JB6021.Text, VbStrConv.Narrow)
-        If IsNumeric(JB6021.Text) = False Then
+        If Decimal.TryParse(JB6021.Text, Nothing) = False Then
             JB6021.Text = 0
             If first = False Then
                 first = True
@@ -418,7 +418,7 @@ Partial Public Class JBC11画
 
         End If
         JB6022.Text = StrConv(JB6022.Text, VbStrConv.Narrow)
-        If IsNumeric(JB6022.Text) = False Then
+        If Decimal.TryParse(JB6022.Text, Nothing) = False Then
             JB6022.Text = 0
             If first = False Then
                 first = True
@@ -429,7 +429,7 @@ Partial Public Class JBC11画
 
         End If
         JB6026.Text = StrConv(JB6026.Text, VbStrConv.Narrow)
-        If IsNumeric(JB6026.Text) = False Then
+        If Decimal.TryParse(JB6026.Text, Nothing) = False Then
             JB6026.Text = 0
             If first = False Then
                 first = True
@@ -440,7 +440,7 @@ Partial Public Class JBC11画
 
         End If
         JB6032.Text = StrConv(JB6032.Text, VbStrConv.Narrow)
-        If IsNumeric(JB6032.Text) = False Then
+        If Decimal.TryParse(JB6032.Text, Nothing) = False Then
             JB6032.Text = 0
             If first = False Then
                 first = True
@@ -451,7 +451,7 @@ Partial Public Class JBC11画
 
         End If
         JB6036.Text = StrConv(JB6036.Text, VbStrConv.Narrow)
-        If IsNumeric(JB6036.Text) = False Then
+        If Decimal.TryParse(JB6036.Text, Nothing) = False Then
             JB6036.Text = 0
             If first = False Then
                 first = True
@@ -462,7 +462,7 @@ Partial Public Class JBC11画
 
         End If
         JB6061.Text = StrConv(JB6061.Text, VbStrConv.Narrow)
-        If IsNumeric(JB6061.Text) = False Then
+        If Decimal.TryParse(JB6061.Text, Nothing) = False Then
             JB6061.Text = 0
             If first = False Then
                 first = True
@@ -473,7 +473,7 @@ Partial Public Class JBC11画
 
         End If
         JB6062.Text = StrConv(JB6062.Text, VbStrConv.Narrow)
-        If IsNumeric(JB6062.Text) = False Then
+        If Decimal.TryParse(JB6062.Text, Nothing) = False Then
             JB6062.Text = 0
             If first = False Then
                 first = True
@@ -484,7 +484,7 @@ Partial Public Class JBC11画
 
         End If
         JB6066.Text = StrConv(JB6066.Text, VbStrConv.Narrow)
-        If IsNumeric(JB6066.Text) = False Then
+        If Decimal.TryParse(JB6066.Text, Nothing) = False Then
             JB6066.Text = 0
             If first = False Then
                 first = True
@@ -495,7 +495,7 @@ Partial Public Class JBC11画
 
         End If
         JB6081.Text = StrConv(JB6081.Text, VbStrConv.Narrow)
-        If IsNumeric(JB6081.Text) = False Then
+        If Decimal.TryParse(JB6081.Text, Nothing) = False Then
             JB6081.Text = 0
             If first = False Then
                 first = True
@@ -506,7 +506,7 @@ Partial Public Class JBC11画
 
         End If
         JB6082.Text = StrConv(JB6082.Text, VbStrConv.Narrow)
-        If IsNumeric(JB6082.Text) = False Then
+        If Decimal.TryParse(JB6082.Text, Nothing) = False Then
             JB6082.Text = 0
             If first = False Then
                 first = True
@@ -517,7 +517,7 @@ Partial Public Class JBC11画
 
         End If
         JB6086.Text = StrConv(JB6086.Text, VbStrConv.Narrow)
-        If IsNumeric(JB6086.Text) = False Then
+        If Decimal.TryParse(JB6086.Text, Nothing) = False Then
             JB6086.Text = 0
             If first = False Then
                 first = True
@@ -528,7 +528,7 @@ Partial Public Class JBC11画
 
         End If
         JB2011.Text = StrConv(JB2011.Text, VbStrConv.Narrow)
-        If IsNumeric(JB2011.Text) = False Then
+        If Decimal.TryParse(JB2011.Text, Nothing) = False Then
             JB2011.Text = 0
             If first = False Then
                 first = True
@@ -539,7 +539,7 @@ Partial Public Class JBC11画
 
         End If
         JB2012.Text = StrConv(JB2012.Text, VbStrConv.Narrow)
-        If IsNumeric(JB2012.Text) = False Then
+        If Decimal.TryParse(JB2012.Text, Nothing) = False Then
             JB2012.Text = 0
             If first = False Then
                 first = True
@@ -550,7 +550,7 @@ Partial Public Class JBC11画
 
         End If
         JB2016.Text = StrConv(JB2016.Text, VbStrConv.Narrow)
-        If IsNumeric(JB2016.Text) = False Then
+        If Decimal.TryParse(JB2016.Text, Nothing) = False Then
             JB2016.Text = 0
             If first = False Then
                 first = True
@@ -561,7 +561,7 @@ Partial Public Class JBC11画
 
         End If
         JB2021.Text = StrConv(JB2021.Text, VbStrConv.Narrow)
-        If IsNumeric(JB2021.Text) = False Then
+        If Decimal.TryParse(JB2021.Text, Nothing) = False Then
             JB2021.Text = 0
             If first = False Then
                 first = True
@@ -572,7 +572,7 @@ Partial Public Class JBC11画
 
         End If
         JB2022.Text = StrConv(JB2022.Text, VbStrConv.Narrow)
-        If IsNumeric(JB2022.Text) = False Then
+        If Decimal.TryParse(JB2022.Text, Nothing) = False Then
             JB2022.Text = 0
             If first = False Then
                 first = True
@@ -583,7 +583,7 @@ Partial Public Class JBC11画
 
         End If
         JB2026.Text = StrConv(JB2026.Text, VbStrConv.Narrow)
-        If IsNumeric(JB2026.Text) = False Then
+        If Decimal.TryParse(JB2026.Text, Nothing) = False Then
             JB2026.Text = 0
             If first = False Then
                 first = True
@@ -594,7 +594,7 @@ Partial Public Class JBC11画
 
         End If
         JB2032.Text = StrConv(JB2032.Text, VbStrConv.Narrow)
-        If IsNumeric(JB2032.Text) = False Then
+        If Decimal.TryParse(JB2032.Text, Nothing) = False Then
             JB2032.Text = 0
             If first = False Then
                 first = True
@@ -605,7 +605,7 @@ Partial Public Class JBC11画
 
         End If
         JB2036.Text = StrConv(JB2036.Text, VbStrConv.Narrow)
-        If IsNumeric(JB2036.Text) = False Then
+        If Decimal.TryParse(JB2036.Text, Nothing) = False Then
             JB2036.Text = 0
             If first = False Then
                 first = True
@@ -616,7 +616,7 @@ Partial Public Class JBC11画
 
         End If
         JB2061.Text = StrConv(JB2061.Text, VbStrConv.Narrow)
-        If IsNumeric(JB2061.Text) = False Then
+        If Decimal.TryParse(JB2061.Text, Nothing) = False Then
             JB2061.Text = 0
             If first = False Then
                 first = True
@@ -627,7 +627,7 @@ Partial Public Class JBC11画
 
         End If
         JB2062.Text = StrConv(JB2062.Text, VbStrConv.Narrow)
-        If IsNumeric(JB2062.Text) = False Then
+        If Decimal.TryParse(JB2062.Text, Nothing) = False Then
             JB2062.Text = 0
             If first = False Then
                 first = True
@@ -638,7 +638,7 @@ Partial Public Class JBC11画
 
         End If
         JB2066.Text = StrConv(JB2066.Text, VbStrConv.Narrow)
-        If IsNumeric(JB2066.Text) = False Then
+        If Decimal.TryParse(JB2066.Text, Nothing) = False Then
             JB2066.Text = 0
             If first = False Then
                 first = True
@@ -649,7 +649,7 @@ Partial Public Class JBC11画
 
         End If
         JB2081.Text = StrConv(JB2081.Text, VbStrConv.Narrow)
-        If IsNumeric(JB2081.Text) = False Then
+        If Decimal.TryParse(JB2081.Text, Nothing) = False Then
             JB2081.Text = 0
             If first = False Then
                 first = True
@@ -660,7 +660,7 @@ Partial Public Class JBC11画
 
         End If
         JB2082.Text = StrConv(JB2082.Text, VbStrConv.Narrow)
-        If IsNumeric(JB2082.Text) = False Then
+        If Decimal.TryParse(JB2082.Text, Nothing) = False Then
             JB2082.Text = 0
             If first = False Then
                 first = True
@@ -671,7 +671,7 @@ Partial Public Class JBC11画
 
         End If
         JB2086.Text = StrConv(JB2086.Text, VbStrConv.Narrow)
-        If IsNumeric(JB2086.Text) = False Then
+        If Decimal.TryParse(JB2086.Text, Nothing) = False Then
             JB2086.Text = 0
             If first = False Then
                 first = True
@@ -682,7 +682,7 @@ Partial Public Class JBC11画
 
         End If
         JB7011.Text = StrConv(JB7011.Text, VbStrConv.Narrow)
-        If IsNumeric(JB7011.Text) = False Then
+        If Decimal.TryParse(JB7011.Text, Nothing) = False Then
             JB7011.Text = 0
             If first = False Then
                 first = True
@@ -693,7 +693,7 @@ Partial Public Class JBC11画
 
         End If
         JB7012.Text = StrConv(JB7012.Text, VbStrConv.Narrow)
-        If IsNumeric(JB7012.Text) = False Then
+        If Decimal.TryParse(JB7012.Text, Nothing) = False Then
             JB7012.Text = 0
             If first = False Then
                 first = True
@@ -704,7 +704,7 @@ Partial Public Class JBC11画
 
         End If
         JB7016.Text = StrConv(JB7016.Text, VbStrConv.Narrow)
-        If IsNumeric(JB7016.Text) = False Then
+        If Decimal.TryParse(JB7016.Text, Nothing) = False Then
             JB7016.Text = 0
             If first = False Then
                 first = True
@@ -715,7 +715,7 @@ Partial Public Class JBC11画
 
         End If
         JB7021.Text = StrConv(JB7021.Text, VbStrConv.Narrow)
-        If IsNumeric(JB7021.Text) = False Then
+        If Decimal.TryParse(JB7021.Text, Nothing) = False Then
             JB7021.Text = 0
             If first = False Then
                 first = True
@@ -726,7 +726,7 @@ Partial Public Class JBC11画
 
         End If
         JB7022.Text = StrConv(JB7022.Text, VbStrConv.Narrow)
-        If IsNumeric(JB7022.Text) = False Then
+        If Decimal.TryParse(JB7022.Text, Nothing) = False Then
             JB7022.Text = 0
             If first = False Then
                 first = True
@@ -737,7 +737,7 @@ Partial Public Class JBC11画
 
         End If
         JB7026.Text = StrConv(JB7026.Text, VbStrConv.Narrow)
-        If IsNumeric(JB7026.Text) = False Then
+        If Decimal.TryParse(JB7026.Text, Nothing) = False Then
             JB7026.Text = 0
             If first = False Then
                 first = True
@@ -748,7 +748,7 @@ Partial Public Class JBC11画
 
         End If
         JB7032.Text = StrConv(JB7032.Text, VbStrConv.Narrow)
-        If IsNumeric(JB7032.Text) = False Then
+        If Decimal.TryParse(JB7032.Text, Nothing) = False Then
             JB7032.Text = 0
             If first = False Then
                 first = True
@@ -759,7 +759,7 @@ Partial Public Class JBC11画
 
         End If
         JB7036.Text = StrConv(JB7036.Text, VbStrConv.Narrow)
-        If IsNumeric(JB7036.Text) = False Then
+        If Decimal.TryParse(JB7036.Text, Nothing) = False Then
             JB7036.Text = 0
             If first = False Then
                 first = True
@@ -770,7 +770,7 @@ Partial Public Class JBC11画
 
         End If
         JB7061.Text = StrConv(JB7061.Text, VbStrConv.Narrow)
-        If IsNumeric(JB7061.Text) = False Then
+        If Decimal.TryParse(JB7061.Text, Nothing) = False Then
             JB7061.Text = 0
             If first = False Then
                 first = True
@@ -781,7 +781,7 @@ Partial Public Class JBC11画
 
         End If
         JB7062.Text = StrConv(JB7062.Text, VbStrConv.Narrow)
-        If IsNumeric(JB7062.Text) = False Then
+        If Decimal.TryParse(JB7062.Text, Nothing) = False Then
             JB7062.Text = 0
             If first = False Then
                 first = True
@@ -792,7 +792,7 @@ Partial Public Class JBC11画
 
         End If
         JB7066.Text = StrConv(JB7066.Text, VbStrConv.Narrow)
-        If IsNumeric(JB7066.Text) = False Then
+        If Decimal.TryParse(JB7066.Text, Nothing) = False Then
             JB7066.Text = 0
             If first = False Then
                 first = True
@@ -803,7 +803,7 @@ Partial Public Class JBC11画
 
         End If
         JB7081.Text = StrConv(JB7081.Text, VbStrConv.Narrow)
-        If IsNumeric(JB7081.Text) = False Then
+        If Decimal.TryParse(JB7081.Text, Nothing) = False Then
             JB7081.Text = 0
             If first = False Then
                 first = True
@@ -814,7 +814,7 @@ Partial Public Class JBC11画
 
         End If
         JB7082.Text = StrConv(JB7082.Text, VbStrConv.Narrow)
-        If IsNumeric(JB7082.Text) = False Then
+        If Decimal.TryParse(JB7082.Text, Nothing) = False Then
             JB7082.Text = 0
             If first = False Then
                 first = True
@@ -825,7 +825,7 @@ Partial Public Class JBC11画
 
         End If
         JB7086.Text = StrConv(JB7086.Text, VbStrConv.Narrow)
-        If IsNumeric(JB7086.Text) = False Then
+        If Decimal.TryParse(JB7086.Text, Nothing) = False Then
             JB7086.Text = 0
             If first = False Then
                 first = True
@@ -836,7 +836,7 @@ Partial Public Class JBC11画
 
         End If
         JB3011.Text = StrConv(JB3011.Text, VbStrConv.Narrow)
-        If IsNumeric(JB3011.Text) = False Then
+        If Decimal.TryParse(JB3011.Text, Nothing) = False Then
             JB3011.Text = 0
             If first = False Then
                 first = True
@@ -847,7 +847,7 @@ Partial Public Class JBC11画
 
         End If
         JB3012.Text = StrConv(JB3012.Text, VbStrConv.Narrow)
-        If IsNumeric(JB3012.Text) = False Then
+        If Decimal.TryParse(JB3012.Text, Nothing) = False Then
             JB3012.Text = 0
             If first = False Then
                 first = True
@@ -858,7 +858,7 @@ Partial Public Class JBC11画
 
         End If
         JB3016.Text = StrConv(JB3016.Text, VbStrConv.Narrow)
-        If IsNumeric(JB3016.Text) = False Then
+        If Decimal.TryParse(JB3016.Text, Nothing) = False Then
             JB3016.Text = 0
             If first = False Then
                 first = True
@@ -869,7 +869,7 @@ Partial Public Class JBC11画
 
         End If
         JB3021.Text = StrConv(JB3021.Text, VbStrConv.Narrow)
-        If IsNumeric(JB3021.Text) = False Then
+        If Decimal.TryParse(JB3021.Text, Nothing) = False Then
             JB3021.Text = 0
             If first = False Then
                 first = True
@@ -880,7 +880,7 @@ Partial Public Class JBC11画
 
         End If
         JB3022.Text = StrConv(JB3022.Text, VbStrConv.Narrow)
-        If IsNumeric(JB3022.Text) = False Then
+        If Decimal.TryParse(JB3022.Text, Nothing) = False Then
             JB3022.Text = 0
             If first = False Then
                 first = True
@@ -891,7 +891,7 @@ Partial Public Class JBC11画
 
         End If
         JB3026.Text = StrConv(JB3026.Text, VbStrConv.Narrow)
-        If IsNumeric(JB3026.Text) = False Then
+        If Decimal.TryParse(JB3026.Text, Nothing) = False Then
             JB3026.Text = 0
             If first = False Then
                 first = True
@@ -902,7 +902,7 @@ Partial Public Class JBC11画
 
         End If
         JB3032.Text = StrConv(JB3032.Text, VbStrConv.Narrow)
-        If IsNumeric(JB3032.Text) = False Then
+        If Decimal.TryParse(JB3032.Text, Nothing) = False Then
             JB3032.Text = 0
             If first = False Then
                 first = True
@@ -913,7 +913,7 @@ Partial Public Class JBC11画
 
         End If
         JB3036.Text = StrConv(JB3036.Text, VbStrConv.Narrow)
-        If IsNumeric(JB3036.Text) = False Then
+        If Decimal.TryParse(JB3036.Text, Nothing) = False Then
             JB3036.Text = 0
             If first = False Then
                 first = True
@@ -924,7 +924,7 @@ Partial Public Class JBC11画
 
         End If
         JB3061.Text = StrConv(JB3061.Text, VbStrConv.Narrow)
-        If IsNumeric(JB3061.Text) = False Then
+        If Decimal.TryParse(JB3061.Text, Nothing) = False Then
             JB3061.Text = 0
             If first = False Then
                 first = True
@@ -935,7 +935,7 @@ Partial Public Class JBC11画
 
         End If
         JB3062.Text = StrConv(JB3062.Text, VbStrConv.Narrow)
-        If IsNumeric(JB3062.Text) = False Then
+        If Decimal.TryParse(JB3062.Text, Nothing) = False Then
             JB3062.Text = 0
             If first = False Then
                 first = True
@@ -946,7 +946,7 @@ Partial Public Class JBC11画
 
         End If
         JB3066.Text = StrConv(JB3066.Text, VbStrConv.Narrow)
-        If IsNumeric(JB3066.Text) = False Then
+        If Decimal.TryParse(JB3066.Text, Nothing) = False Then
             JB3066.Text = 0
             If first = False Then
                 first = True
@@ -957,7 +957,7 @@ Partial Public Class JBC11画
 
         End If
         JB3081.Text = StrConv(JB3081.Text, VbStrConv.Narrow)
-        If IsNumeric(JB3081.Text) = False Then
+        If Decimal.TryParse(JB3081.Text, Nothing) = False Then
             JB3081.Text = 0
             If first = False Then
                 first = True
@@ -968,7 +968,7 @@ Partial Public Class JBC11画
 
         End If
         JB3082.Text = StrConv(JB3082.Text, VbStrConv.Narrow)
-        If IsNumeric(JB3082.Text) = False Then
+        If Decimal.TryParse(JB3082.Text, Nothing) = False Then
             JB3082.Text = 0
             If first = False Then
                 first = True
@@ -979,7 +979,7 @@ Partial Public Class JBC11画
 
         End If
         JB3086.Text = StrConv(JB3086.Text, VbStrConv.Narrow)
-        If IsNumeric(JB3086.Text) = False Then
+        If Decimal.TryParse(JB3086.Text, Nothing) = False Then
             JB3086.Text = 0
             If first = False Then
                 first = True
@@ -990,7 +990,7 @@ Partial Public Class JBC11画
 
         End If
         JB5011.Text = StrConv(JB5011.Text, VbStrConv.Narrow)
-        If IsNumeric(JB5011.Text) = False Then
+        If Decimal.TryParse(JB5011.Text, Nothing) = False Then
             JB5011.Text = 0
             If first = False Then
                 first = True
@@ -1001,7 +1001,7 @@ Partial Public Class JBC11画
 
         End If
         JB5012.Text = StrConv(JB5012.Text, VbStrConv.Narrow)
-        If IsNumeric(JB5012.Text) = False Then
+        If Decimal.TryParse(JB5012.Text, Nothing) = False Then
             JB5012.Text = 0
             If first = False Then
                 first = True
@@ -1012,7 +1012,7 @@ Partial Public Class JBC11画
 
         End If
         JB5016.Text = StrConv(JB5016.Text, VbStrConv.Narrow)
-        If IsNumeric(JB5016.Text) = False Then
+        If Decimal.TryParse(JB5016.Text, Nothing) = False Then
             JB5016.Text = 0
             If first = False Then
                 first = True
@@ -1023,7 +1023,7 @@ Partial Public Class JBC11画
 
         End If
         JB5021.Text = StrConv(JB5021.Text, VbStrConv.Narrow)
-        If IsNumeric(JB5021.Text) = False Then
+        If Decimal.TryParse(JB5021.Text, Nothing) = False Then
             JB5021.Text = 0
             If first = False Then
                 first = True
@@ -1034,7 +1034,7 @@ Partial Public Class JBC11画
 
         End If
         JB5022.Text = StrConv(JB5022.Text, VbStrConv.Narrow)
-        If IsNumeric(JB5022.Text) = False Then
+        If Decimal.TryParse(JB5022.Text, Nothing) = False Then
             JB5022.Text = 0
             If first = False Then
                 first = True
@@ -1045,7 +1045,7 @@ Partial Public Class JBC11画
 
         End If
         JB5026.Text = StrConv(JB5026.Text, VbStrConv.Narrow)
-        If IsNumeric(JB5026.Text) = False Then
+        If Decimal.TryParse(JB5026.Text, Nothing) = False Then
             JB5026.Text = 0
             If first = False Then
                 first = True
@@ -1056,7 +1056,7 @@ Partial Public Class JBC11画
 
         End If
         JB5032.Text = StrConv(JB5032.Text, VbStrConv.Narrow)
-        If IsNumeric(JB5032.Text) = False Then
+        If Decimal.TryParse(JB5032.Text, Nothing) = False Then
             JB5032.Text = 0
             If first = False Then
                 first = True
@@ -1067,7 +1067,7 @@ Partial Public Class JBC11画
 
         End If
         JB5036.Text = StrConv(JB5036.Text, VbStrConv.Narrow)
-        If IsNumeric(JB5036.Text) = False Then
+        If Decimal.TryParse(JB5036.Text, Nothing) = False Then
             JB5036.Text = 0
             If first = False Then
                 first = True
@@ -1078,7 +1078,7 @@ Partial Public Class JBC11画
 
         End If
         JB5061.Text = StrConv(JB5061.Text, VbStrConv.Narrow)
-        If IsNumeric(JB5061.Text) = False Then
+        If Decimal.TryParse(JB5061.Text, Nothing) = False Then
             JB5061.Text = 0
             If first = False Then
                 first = True
@@ -1089,7 +1089,7 @@ Partial Public Class JBC11画
 
         End If
         JB5062.Text = StrConv(JB5062.Text, VbStrConv.Narrow)
-        If IsNumeric(JB5062.Text) = False Then
+        If Decimal.TryParse(JB5062.Text, Nothing) = False Then
             JB5062.Text = 0
             If first = False Then
                 first = True
@@ -1100,7 +1100,7 @@ Partial Public Class JBC11画
 
         End If
         JB5066.Text = StrConv(JB5066.Text, VbStrConv.Narrow)
-        If IsNumeric(JB5066.Text) = False Then
+        If Decimal.TryParse(JB5066.Text, Nothing) = False Then
             JB5066.Text = 0
             If first = False Then
                 first = True
@@ -1111,7 +1111,7 @@ Partial Public Class JBC11画
 
         End If
         JB5081.Text = StrConv(JB5081.Text, VbStrConv.Narrow)
-        If IsNumeric(JB5081.Text) = False Then
+        If Decimal.TryParse(JB5081.Text, Nothing) = False Then
             JB5081.Text = 0
             If first = False Then
                 first = True
@@ -1122,7 +1122,7 @@ Partial Public Class JBC11画
 
         End If
         JB5082.Text = StrConv(JB5082.Text, VbStrConv.Narrow)
-        If IsNumeric(JB5082.Text) = False Then
+        If Decimal.TryParse(JB5082.Text, Nothing) = False Then
             JB5082.Text = 0
             If first = False Then
                 first = True
@@ -1133,7 +1133,7 @@ Partial Public Class JBC11画
 
         End If
         JB5086.Text = StrConv(JB5086.Text, VbStrConv.Narrow)
-        If IsNumeric(JB5086.Text) = False Then
+        If Decimal.TryParse(JB5086.Text, Nothing) = False Then
             JB5086.Text = 0
             If first = False Then
                 first = True
@@ -1144,7 +1144,7 @@ Partial Public Class JBC11画
 
         End If
         JB4011.Text = StrConv(JB4011.Text, VbStrConv.Narrow)
-        If IsNumeric(JB4011.Text) = False Then
+        If Decimal.TryParse(JB4011.Text, Nothing) = False Then
             JB4011.Text = 0
             If first = False Then
                 first = True
@@ -1155,7 +1155,7 @@ Partial Public Class JBC11画
 
         End If
         JB4012.Text = StrConv(JB4012.Text, VbStrConv.Narrow)
-        If IsNumeric(JB4012.Text) = False Then
+        If Decimal.TryParse(JB4012.Text, Nothing) = False Then
             JB4012.Text = 0
             If first = False Then
                 first = True
@@ -1166,7 +1166,7 @@ Partial Public Class JBC11画
 
         End If
         JB4016.Text = StrConv(JB4016.Text, VbStrConv.Narrow)
-        If IsNumeric(JB4016.Text) = False Then
+        If Decimal.TryParse(JB4016.Text, Nothing) = False Then
             JB4016.Text = 0
             If first = False Then
                 first = True
@@ -1177,7 +1177,7 @@ Partial Public Class JBC11画
 
         End If
         JB4021.Text = StrConv(JB4021.Text, VbStrConv.Narrow)
-        If IsNumeric(JB4021.Text) = False Then
+        If Decimal.TryParse(JB4021.Text, Nothing) = False Then
             JB4021.Text = 0
             If first = False Then
                 first = True
@@ -1188,7 +1188,7 @@ Partial Public Class JBC11画
 
         End If
         JB4022.Text = StrConv(JB4022.Text, VbStrConv.Narrow)
-        If IsNumeric(JB4022.Text) = False Then
+        If Decimal.TryParse(JB4022.Text, Nothing) = False Then
             JB4022.Text = 0
             If first = False Then
                 first = True
@@ -1199,7 +1199,7 @@ Partial Public Class JBC11画
 
         End If
         JB4026.Text = StrConv(JB4026.Text, VbStrConv.Narrow)
-        If IsNumeric(JB4026.Text) = False Then
+        If Decimal.TryParse(JB4026.Text, Nothing) = False Then
             JB4026.Text = 0
             If first = False Then
                 first = True
@@ -1210,7 +1210,7 @@ Partial Public Class JBC11画
 
         End If
         JB4032.Text = StrConv(JB4032.Text, VbStrConv.Narrow)
-        If IsNumeric(JB4032.Text) = False Then
+        If Decimal.TryParse(JB4032.Text, Nothing) = False Then
             JB4032.Text = 0
             If first = False Then
                 first = True
@@ -1221,7 +1221,7 @@ Partial Public Class JBC11画
 
         End If
         JB4036.Text = StrConv(JB4036.Text, VbStrConv.Narrow)
-        If IsNumeric(JB4036.Text) = False Then
+        If Decimal.TryParse(JB4036.Text, Nothing) = False Then
             JB4036.Text = 0
             If first = False Then
                 first = True
@@ -1232,7 +1232,7 @@ Partial Public Class JBC11画
 
         End If
         JB4061.Text = StrConv(JB4061.Text, VbStrConv.Narrow)
-        If IsNumeric(JB4061.Text) = False Then
+        If Decimal.TryParse(JB4061.Text, Nothing) = False Then
             JB4061.Text = 0
             If first = False Then
                 first = True
@@ -1243,7 +1243,7 @@ Partial Public Class JBC11画
 
         End If
         JB4062.Text = StrConv(JB4062.Text, VbStrConv.Narrow)
-        If IsNumeric(JB4062.Text) = False Then
+        If Decimal.TryParse(JB4062.Text, Nothing) = False Then
             JB4062.Text = 0
             If first = False Then
                 first = True
@@ -1254,7 +1254,7 @@ Partial Public Class JBC11画
 
         End If
         JB4066.Text = StrConv(JB4066.Text, VbStrConv.Narrow)
-        If IsNumeric(JB4066.Text) = False Then
+        If Decimal.TryParse(JB4066.Text, Nothing) = False Then
             JB4066.Text = 0
             If first = False Then
                 first = True
@@ -1265,7 +1265,7 @@ Partial Public Class JBC11画
 
         End If
         JB4081.Text = StrConv(JB4081.Text, VbStrConv.Narrow)
-        If IsNumeric(JB4081.Text) = False Then
+        If Decimal.TryParse(JB4081.Text, Nothing) = False Then
             JB4081.Text = 0
             If first = False Then
                 first = True
@@ -1276,7 +1276,7 @@ Partial Public Class JBC11画
 
         End If
         JB4082.Text = StrConv(JB4082.Text, VbStrConv.Narrow)
-        If IsNumeric(JB4082.Text) = False Then
+        If Decimal.TryParse(JB4082.Text, Nothing) = False Then
             JB4082.Text = 0
             If first = False Then
                 first = True
@@ -1287,7 +1287,7 @@ Partial Public Class JBC11画
 
         End If
         JB4086.Text = StrConv(JB4086.Text, VbStrConv.Narrow)
-        If IsNumeric(JB4086.Text) = False Then
+        If Decimal.TryParse(JB4086.Text, Nothing) = False Then
             JB4086.Text = 0
             If first = False Then
                 first = True

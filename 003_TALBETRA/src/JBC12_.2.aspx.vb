@@ -442,9 +442,9 @@ Public Class JBC12画
         Dim WW_ErrObj As TextBox = Nothing
 
         ' Narrowing turns full-width digits and commas into half-width ones, so input such as
-        ' "１２３" passes IsNumeric.
+        ' "１２３" passes Decimal.TryParse.
         JB1014.Text = StrConv(JB1014.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1014.Text) = False Then
+        If Decimal.TryParse(JB1014.Text, Nothing) = False Then
             ' A bad field becomes 0 and checking goes on through every field. Only the first bad
             ' field is kept, to receive focus.
             JB1014.Text = 0
@@ -460,7 +460,7 @@ Public Class JBC12画
         End If
 
         JB1015.Text = StrConv(JB1015.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1015.Text) = False Then
+        If Decimal.TryParse(JB1015.Text, Nothing) = False Then
             JB1015.Text = 0
             If WW_ChkErr = False Then
                 WW_ChkErr = True
@@ -471,7 +471,7 @@ Public Class JBC12画
         End If
 
         JB1016.Text = StrConv(JB1016.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1016.Text) = False Then
+        If Decimal.TryParse(JB1016.Text, Nothing) = False Then
             JB1016.Text = 0
             If WW_ChkErr = False Then
                 WW_ChkErr = True
@@ -482,7 +482,7 @@ Public Class JBC12画
         End If
 
         JB1017.Text = StrConv(JB1017.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1017.Text) = False Then
+        If Decimal.TryParse(JB1017.Text, Nothing) = False Then
             JB1017.Text = 0
             If WW_ChkErr = False Then
                 WW_ChkErr = True
@@ -493,7 +493,7 @@ Public Class JBC12画
         End If
 
         JB1040.Text = StrConv(JB1040.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1040.Text) = False Then
+        If Decimal.TryParse(JB1040.Text, Nothing) = False Then
             JB1040.Text = 0
             If WW_ChkErr = False Then
                 WW_ChkErr = True
@@ -504,7 +504,7 @@ Public Class JBC12画
         End If
 
         JB1018.Text = StrConv(JB1018.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1018.Text) = False Then
+        If Decimal.TryParse(JB1018.Text, Nothing) = False Then
             JB1018.Text = 0
             If WW_ChkErr = False Then
                 WW_ChkErr = True
@@ -515,7 +515,7 @@ Public Class JBC12画
         End If
 
         JB1041.Text = StrConv(JB1041.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1041.Text) = False Then
+        If Decimal.TryParse(JB1041.Text, Nothing) = False Then
             JB1041.Text = 0
             If WW_ChkErr = False Then
                 WW_ChkErr = True
@@ -526,7 +526,7 @@ Public Class JBC12画
         End If
 
         JB1042.Text = StrConv(JB1042.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB1042.Text) = False Then
+        If Decimal.TryParse(JB1042.Text, Nothing) = False Then
             JB1042.Text = 0
             If WW_ChkErr = False Then
                 WW_ChkErr = True
@@ -537,7 +537,7 @@ Public Class JBC12画
         End If
 
         JB6014.Text = StrConv(JB6014.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB6014.Text) = False Then
+        If Decimal.TryParse(JB6014.Text, Nothing) = False Then
             JB6014.Text = 0
             If WW_ChkErr = False Then
                 WW_ChkErr = True
@@ -548,7 +548,7 @@ Public Class JBC12画
         End If
 
         JB6015.Text = StrConv(JB6015.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB6015.Text) = False Then
+        If Decimal.TryParse(JB6015.Text, Nothing) = False Then
             JB6015.Text = 0
             If WW_ChkErr = False Then
                 WW_ChkErr = True
@@ -559,7 +559,7 @@ Public Class JBC12画
         End If
 
         JB6016.Text = StrConv(JB6016.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB6016.Text) = False Then
+        If Decimal.TryParse(JB6016.Text, Nothing) = False Then
             JB6016.Text = 0
             If WW_ChkErr = False Then
                 WW_ChkErr = True
@@ -570,7 +570,7 @@ Public Class JBC12画
         End If
 
         JB6017.Text = StrConv(JB6017.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB6017.Text) = False Then
+        If Decimal.TryParse(JB6017.Text, Nothing) = False Then
             JB6017.Text = 0
             If WW_ChkErr = False Then
                 WW_ChkErr = True
@@ -581,7 +581,7 @@ Public Class JBC12画
         End If
 
         JB6040.Text = StrConv(JB6040.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB6040.Text) = False Then
+        If Decimal.TryParse(JB6040.Text, Nothing) = False Then
             JB6040.Text = 0
             If WW_ChkErr = False Then
                 WW_ChkErr = True
@@ -592,7 +592,7 @@ Public Class JBC12画
         End If
 
         JB6018.Text = StrConv(JB6018.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB6018.Text) = False Then
+        If Decimal.TryParse(JB6018.Text, Nothing) = False Then
             JB6018.Text = 0
             If WW_ChkErr = False Then
                 WW_ChkErr = True
@@ -603,7 +603,7 @@ Public Class JBC12画
         End If
 
         JB6041.Text = StrConv(JB6041.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB6041.Text) = False Then
+        If Decimal.TryParse(JB6041.Text, Nothing) = False Then
             JB6041.Text = 0
             If WW_ChkErr = False Then
                 WW_ChkErr = True
@@ -614,7 +614,7 @@ Public Class JBC12画
         End If
 
         JB2014.Text = StrConv(JB2014.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB2014.Text) = False Then
+        If Decimal.TryParse(JB2014.Text, Nothing) = False Then
             JB2014.Text = 0
             If WW_ChkErr = False Then
                 WW_ChkErr = True
@@ -625,7 +625,7 @@ Public Class JBC12画
         End If
 
         JB2015.Text = StrConv(JB2015.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB2015.Text) = False Then
+        If Decimal.TryParse(JB2015.Text, Nothing) = False Then
             JB2015.Text = 0
             If WW_ChkErr = False Then
                 WW_ChkErr = True
@@ -636,7 +636,7 @@ Public Class JBC12画
         End If
 
         JB2016.Text = StrConv(JB2016.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB2016.Text) = False Then
+        If Decimal.TryParse(JB2016.Text, Nothing) = False Then
             JB2016.Text = 0
             If WW_ChkErr = False Then
                 WW_ChkErr = True
@@ -647,7 +647,7 @@ Public Class JBC12画
         End If
 
         JB2017.Text = StrConv(JB2017.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB2017.Text) = False Then
+        If Decimal.TryParse(JB2017.Text, Nothing) = False Then
             JB2017.Text = 0
             If WW_ChkErr = False Then
                 WW_ChkErr = True
@@ -658,7 +658,7 @@ Public Class JBC12画
         End If
 
         JB2040.Text = StrConv(JB2040.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB2040.Text) = False Then
+        If Decimal.TryParse(JB2040.Text, Nothing) = False Then
             JB2040.Text = 0
             If WW_ChkErr = False Then
                 WW_ChkErr = True
@@ -669,7 +669,7 @@ Public Class JBC12画
         End If
 
         JB2018.Text = StrConv(JB2018.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB2018.Text) = False Then
+        If Decimal.TryParse(JB2018.Text, Nothing) = False Then
             JB2018.Text = 0
             If WW_ChkErr = False Then
                 WW_ChkErr = True
@@ -680,7 +680,7 @@ Public Class JBC12画
         End If
 
         JB2041.Text = StrConv(JB2041.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB2041.Text) = False Then
+        If Decimal.TryParse(JB2041.Text, Nothing) = False Then
             JB2041.Text = 0
             If WW_ChkErr = False Then
                 WW_ChkErr = True
@@ -691,7 +691,7 @@ Public Class JBC12画
         End If
 
         JB3014.Text = StrConv(JB3014.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB3014.Text) = False Then
+        If Decimal.TryParse(JB3014.Text, Nothing) = False Then
             JB3014.Text = 0
             If WW_ChkErr = False Then
                 WW_ChkErr = True
@@ -702,7 +702,7 @@ Public Class JBC12画
         End If
 
         JB3015.Text = StrConv(JB3015.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB3015.Text) = False Then
+        If Decimal.TryParse(JB3015.Text, Nothing) = False Then
             JB3015.Text = 0
             If WW_ChkErr = False Then
                 WW_ChkErr = True
@@ -713,7 +713,7 @@ Public Class JBC12画
         End If
 
         JB3016.Text = StrConv(JB3016.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB3016.Text) = False Then
+        If Decimal.TryParse(JB3016.Text, Nothing) = False Then
             JB3016.Text = 0
             If WW_ChkErr = False Then
                 WW_ChkErr = True
@@ -724,7 +724,7 @@ Public Class JBC12画
         End If
 
         JB3017.Text = StrConv(JB3017.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB3017.Text) = False Then
+        If Decimal.TryParse(JB3017.Text, Nothing) = False Then
             JB3017.Text = 0
             If WW_ChkErr = False Then
                 WW_ChkErr = True
@@ -735,7 +735,7 @@ Public Class JBC12画
         End If
 
         JB3040.Text = StrConv(JB3040.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB3040.Text) = False Then
+        If Decimal.TryParse(JB3040.Text, Nothing) = False Then
             JB3040.Text = 0
             If WW_ChkErr = False Then
                 WW_ChkErr = True
@@ -746,7 +746,7 @@ Public Class JBC12画
         End If
 
         JB3018.Text = StrConv(JB3018.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB3018.Text) = False Then
+        If Decimal.TryParse(JB3018.Text, Nothing) = False Then
             JB3018.Text = 0
             If WW_ChkErr = False Then
                 WW_ChkErr = True
@@ -757,7 +757,7 @@ Public Class JBC12画
         End If
 
         JB3041.Text = StrConv(JB3041.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB3041.Text) = False Then
+        If Decimal.TryParse(JB3041.Text, Nothing) = False Then
             JB3041.Text = 0
             If WW_ChkErr = False Then
                 WW_ChkErr = True
@@ -768,7 +768,7 @@ Public Class JBC12画
         End If
 
         JB4014.Text = StrConv(JB4014.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB4014.Text) = False Then
+        If Decimal.TryParse(JB4014.Text, Nothing) = False Then
             JB4014.Text = 0
             If WW_ChkErr = False Then
                 WW_ChkErr = True
@@ -779,7 +779,7 @@ Public Class JBC12画
         End If
 
         JB4015.Text = StrConv(JB4015.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB4015.Text) = False Then
+        If Decimal.TryParse(JB4015.Text, Nothing) = False Then
             JB4015.Text = 0
             If WW_ChkErr = False Then
                 WW_ChkErr = True
@@ -790,7 +790,7 @@ Public Class JBC12画
         End If
 
         JB4016.Text = StrConv(JB4016.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB4016.Text) = False Then
+        If Decimal.TryParse(JB4016.Text, Nothing) = False Then
             JB4016.Text = 0
             If WW_ChkErr = False Then
                 WW_ChkErr = True
@@ -801,7 +801,7 @@ Public Class JBC12画
         End If
 
         JB4017.Text = StrConv(JB4017.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB4017.Text) = False Then
+        If Decimal.TryParse(JB4017.Text, Nothing) = False Then
             JB4017.Text = 0
             If WW_ChkErr = False Then
                 WW_ChkErr = True
@@ -812,7 +812,7 @@ Public Class JBC12画
         End If
 
         JB4040.Text = StrConv(JB4040.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB4040.Text) = False Then
+        If Decimal.TryParse(JB4040.Text, Nothing) = False Then
             JB4040.Text = 0
             If WW_ChkErr = False Then
                 WW_ChkErr = True
@@ -823,7 +823,7 @@ Public Class JBC12画
         End If
 
         JB4018.Text = StrConv(JB4018.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB4018.Text) = False Then
+        If Decimal.TryParse(JB4018.Text, Nothing) = False Then
             JB4018.Text = 0
             If WW_ChkErr = False Then
                 WW_ChkErr = True
@@ -834,7 +834,7 @@ Public Class JBC12画
         End If
 
         JB4041.Text = StrConv(JB4041.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB4041.Text) = False Then
+        If Decimal.TryParse(JB4041.Text, Nothing) = False Then
             JB4041.Text = 0
             If WW_ChkErr = False Then
                 WW_ChkErr = True
@@ -845,7 +845,7 @@ Public Class JBC12画
         End If
 
         JB7014.Text = StrConv(JB7014.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(JB7014.Text) = False Then
+        If Decimal.TryParse(JB7014.Text, Nothing) = False Then
             JB7014.Text = 0
             If WW_ChkErr = False Then
                 WW_ChkErr = True

@@ -24,9 +24,9 @@ Partial Public Class JBC13画
         ' JB1043 and JB1081 to JB1083 are not in this list because they are outputs, overwritten
         ' in the totals section.
         JB1011.Text = StrConv(JB1011.Text, VbStrConv.Narrow)
-        ' IsNumeric returns False for an empty string, so a blank cell is rejected and raises the
+        ' Decimal.TryParse returns False for an empty string, so a blank cell is rejected and raises the
         ' warning just as text does.
-        If Not IsNumeric(JB1011.Text) Then
+        If Not Decimal.TryParse(JB1011.Text, Nothing) Then
             ' The integer 0 becomes the text "0". Every cell must hold parseable text before the
             ' totals run, because each total reads the cells back through Decimal.Parse. What the
             ' user typed is discarded and not kept anywhere.
@@ -49,7 +49,7 @@ Partial Public Class JBC13画
         ' Same steps as JB1011. Because the cell is reformatted without decimals, two cells
         ' holding 0.4 each show "0", and the totals add those zeros rather than 0.8.
         JB1012.Text = StrConv(JB1012.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB1012.Text) Then
+        If Not Decimal.TryParse(JB1012.Text, Nothing) Then
             JB1012.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -59,7 +59,7 @@ Partial Public Class JBC13画
             JB1012.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1012.Text))
         End If
         JB1013.Text = StrConv(JB1013.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB1013.Text) Then
+        If Not Decimal.TryParse(JB1013.Text, Nothing) Then
             JB1013.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -70,7 +70,7 @@ Partial Public Class JBC13画
         End If
 
         JB1021.Text = StrConv(JB1021.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB1021.Text) Then
+        If Not Decimal.TryParse(JB1021.Text, Nothing) Then
             JB1021.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -80,7 +80,7 @@ Partial Public Class JBC13画
             JB1021.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1021.Text))
         End If
         JB1022.Text = StrConv(JB1022.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB1022.Text) Then
+        If Not Decimal.TryParse(JB1022.Text, Nothing) Then
             JB1022.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -90,7 +90,7 @@ Partial Public Class JBC13画
             JB1022.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1022.Text))
         End If
         JB1023.Text = StrConv(JB1023.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB1023.Text) Then
+        If Not Decimal.TryParse(JB1023.Text, Nothing) Then
             JB1023.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -101,7 +101,7 @@ Partial Public Class JBC13画
         End If
 
         JB1031.Text = StrConv(JB1031.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB1031.Text) Then
+        If Not Decimal.TryParse(JB1031.Text, Nothing) Then
             JB1031.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -111,7 +111,7 @@ Partial Public Class JBC13画
             JB1031.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1031.Text))
         End If
         JB1032.Text = StrConv(JB1032.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB1032.Text) Then
+        If Not Decimal.TryParse(JB1032.Text, Nothing) Then
             JB1032.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -121,7 +121,7 @@ Partial Public Class JBC13画
             JB1032.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1032.Text))
         End If
         JB1033.Text = StrConv(JB1033.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB1033.Text) Then
+        If Not Decimal.TryParse(JB1033.Text, Nothing) Then
             JB1033.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -132,7 +132,7 @@ Partial Public Class JBC13画
         End If
 
         JB1051.Text = StrConv(JB1051.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB1051.Text) Then
+        If Not Decimal.TryParse(JB1051.Text, Nothing) Then
             JB1051.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -142,7 +142,7 @@ Partial Public Class JBC13画
             JB1051.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1051.Text))
         End If
         JB1052.Text = StrConv(JB1052.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB1052.Text) Then
+        If Not Decimal.TryParse(JB1052.Text, Nothing) Then
             JB1052.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -152,7 +152,7 @@ Partial Public Class JBC13画
             JB1052.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1052.Text))
         End If
         JB1053.Text = StrConv(JB1053.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB1053.Text) Then
+        If Not Decimal.TryParse(JB1053.Text, Nothing) Then
             JB1053.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -163,7 +163,7 @@ Partial Public Class JBC13画
         End If
 
         JB1061.Text = StrConv(JB1061.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB1061.Text) Then
+        If Not Decimal.TryParse(JB1061.Text, Nothing) Then
             JB1061.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -173,7 +173,7 @@ Partial Public Class JBC13画
             JB1061.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1061.Text))
         End If
         JB1062.Text = StrConv(JB1062.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB1062.Text) Then
+        If Not Decimal.TryParse(JB1062.Text, Nothing) Then
             JB1062.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -183,7 +183,7 @@ Partial Public Class JBC13画
             JB1062.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1062.Text))
         End If
         JB1063.Text = StrConv(JB1063.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB1063.Text) Then
+        If Not Decimal.TryParse(JB1063.Text, Nothing) Then
             JB1063.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -194,7 +194,7 @@ Partial Public Class JBC13画
         End If
 
         JB1071.Text = StrConv(JB1071.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB1071.Text) Then
+        If Not Decimal.TryParse(JB1071.Text, Nothing) Then
             JB1071.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -204,7 +204,7 @@ Partial Public Class JBC13画
             JB1071.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1071.Text))
         End If
         JB1072.Text = StrConv(JB1072.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB1072.Text) Then
+        If Not Decimal.TryParse(JB1072.Text, Nothing) Then
             JB1072.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -214,7 +214,7 @@ Partial Public Class JBC13画
             JB1072.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1072.Text))
         End If
         JB1073.Text = StrConv(JB1073.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB1073.Text) Then
+        If Not Decimal.TryParse(JB1073.Text, Nothing) Then
             JB1073.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -227,7 +227,7 @@ Partial Public Class JBC13画
         ' Group 6 is checked right after group 1, so a bad cell here takes focus ahead of any bad
         ' cell in groups 2, 7, 3, 5 and 4, but not ahead of one in group 1.
         JB6011.Text = StrConv(JB6011.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB6011.Text) Then
+        If Not Decimal.TryParse(JB6011.Text, Nothing) Then
             JB6011.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -237,7 +237,7 @@ Partial Public Class JBC13画
             JB6011.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB6011.Text))
         End If
         JB6012.Text = StrConv(JB6012.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB6012.Text) Then
+        If Not Decimal.TryParse(JB6012.Text, Nothing) Then
             JB6012.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -247,7 +247,7 @@ Partial Public Class JBC13画
             JB6012.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB6012.Text))
         End If
         JB6013.Text = StrConv(JB6013.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB6013.Text) Then
+        If Not Decimal.TryParse(JB6013.Text, Nothing) Then
             JB6013.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -258,7 +258,7 @@ Partial Public Class JBC13画
         End If
 
         JB6021.Text = StrConv(JB6021.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB6021.Text) Then
+        If Not Decimal.TryParse(JB6021.Text, Nothing) Then
             JB6021.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -268,7 +268,7 @@ Partial Public Class JBC13画
             JB6021.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB6021.Text))
         End If
         JB6022.Text = StrConv(JB6022.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB6022.Text) Then
+        If Not Decimal.TryParse(JB6022.Text, Nothing) Then
             JB6022.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -278,7 +278,7 @@ Partial Public Class JBC13画
             JB6022.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB6022.Text))
         End If
         JB6023.Text = StrConv(JB6023.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB6023.Text) Then
+        If Not Decimal.TryParse(JB6023.Text, Nothing) Then
             JB6023.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -289,7 +289,7 @@ Partial Public Class JBC13画
         End If
 
         JB6031.Text = StrConv(JB6031.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB6031.Text) Then
+        If Not Decimal.TryParse(JB6031.Text, Nothing) Then
             JB6031.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -299,7 +299,7 @@ Partial Public Class JBC13画
             JB6031.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB6031.Text))
         End If
         JB6032.Text = StrConv(JB6032.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB6032.Text) Then
+        If Not Decimal.TryParse(JB6032.Text, Nothing) Then
             JB6032.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -309,7 +309,7 @@ Partial Public Class JBC13画
             JB6032.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB6032.Text))
         End If
         JB6033.Text = StrConv(JB6033.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB6033.Text) Then
+        If Not Decimal.TryParse(JB6033.Text, Nothing) Then
             JB6033.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -320,7 +320,7 @@ Partial Public Class JBC13画
         End If
 
         JB6051.Text = StrConv(JB6051.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB6051.Text) Then
+        If Not Decimal.TryParse(JB6051.Text, Nothing) Then
             JB6051.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -330,7 +330,7 @@ Partial Public Class JBC13画
             JB6051.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB6051.Text))
         End If
         JB6052.Text = StrConv(JB6052.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB6052.Text) Then
+        If Not Decimal.TryParse(JB6052.Text, Nothing) Then
             JB6052.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -340,7 +340,7 @@ Partial Public Class JBC13画
             JB6052.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB6052.Text))
         End If
         JB6053.Text = StrConv(JB6053.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB6053.Text) Then
+        If Not Decimal.TryParse(JB6053.Text, Nothing) Then
             JB6053.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -351,7 +351,7 @@ Partial Public Class JBC13画
         End If
 
         JB6061.Text = StrConv(JB6061.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB6061.Text) Then
+        If Not Decimal.TryParse(JB6061.Text, Nothing) Then
             JB6061.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -361,7 +361,7 @@ Partial Public Class JBC13画
             JB6061.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB6061.Text))
         End If
         JB6062.Text = StrConv(JB6062.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB6062.Text) Then
+        If Not Decimal.TryParse(JB6062.Text, Nothing) Then
             JB6062.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -371,7 +371,7 @@ Partial Public Class JBC13画
             JB6062.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB6062.Text))
         End If
         JB6063.Text = StrConv(JB6063.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB6063.Text) Then
+        If Not Decimal.TryParse(JB6063.Text, Nothing) Then
             JB6063.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -382,7 +382,7 @@ Partial Public Class JBC13画
         End If
 
         JB6071.Text = StrConv(JB6071.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB6071.Text) Then
+        If Not Decimal.TryParse(JB6071.Text, Nothing) Then
             JB6071.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -392,7 +392,7 @@ Partial Public Class JBC13画
             JB6071.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB6071.Text))
         End If
         JB6072.Text = StrConv(JB6072.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB6072.Text) Then
+        If Not Decimal.TryParse(JB6072.Text, Nothing) Then
             JB6072.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -402,7 +402,7 @@ Partial Public Class JBC13画
             JB6072.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB6072.Text))
         End If
         JB6073.Text = StrConv(JB6073.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB6073.Text) Then
+        If Not Decimal.TryParse(JB6073.Text, Nothing) Then
             JB6073.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -415,7 +415,7 @@ Partial Public Class JBC13画
         ' Group 2 comes third in the focus order. The groups share no state except NfFlg and
         ' NcCtl, so moving a block changes only which cell receives focus.
         JB2011.Text = StrConv(JB2011.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB2011.Text) Then
+        If Not Decimal.TryParse(JB2011.Text, Nothing) Then
             JB2011.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -425,7 +425,7 @@ Partial Public Class JBC13画
             JB2011.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB2011.Text))
         End If
         JB2012.Text = StrConv(JB2012.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB2012.Text) Then
+        If Not Decimal.TryParse(JB2012.Text, Nothing) Then
             JB2012.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -435,7 +435,7 @@ Partial Public Class JBC13画
             JB2012.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB2012.Text))
         End If
         JB2013.Text = StrConv(JB2013.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB2013.Text) Then
+        If Not Decimal.TryParse(JB2013.Text, Nothing) Then
             JB2013.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -446,7 +446,7 @@ Partial Public Class JBC13画
         End If
 
         JB2021.Text = StrConv(JB2021.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB2021.Text) Then
+        If Not Decimal.TryParse(JB2021.Text, Nothing) Then
             JB2021.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -456,7 +456,7 @@ Partial Public Class JBC13画
             JB2021.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB2021.Text))
         End If
         JB2022.Text = StrConv(JB2022.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB2022.Text) Then
+        If Not Decimal.TryParse(JB2022.Text, Nothing) Then
             JB2022.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -466,7 +466,7 @@ Partial Public Class JBC13画
             JB2022.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB2022.Text))
         End If
         JB2023.Text = StrConv(JB2023.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB2023.Text) Then
+        If Not Decimal.TryParse(JB2023.Text, Nothing) Then
             JB2023.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -477,7 +477,7 @@ Partial Public Class JBC13画
         End If
 
         JB2031.Text = StrConv(JB2031.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB2031.Text) Then
+        If Not Decimal.TryParse(JB2031.Text, Nothing) Then
             JB2031.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -487,7 +487,7 @@ Partial Public Class JBC13画
             JB2031.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB2031.Text))
         End If
         JB2032.Text = StrConv(JB2032.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB2032.Text) Then
+        If Not Decimal.TryParse(JB2032.Text, Nothing) Then
             JB2032.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -497,7 +497,7 @@ Partial Public Class JBC13画
             JB2032.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB2032.Text))
         End If
         JB2033.Text = StrConv(JB2033.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB2033.Text) Then
+        If Not Decimal.TryParse(JB2033.Text, Nothing) Then
             JB2033.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -508,7 +508,7 @@ Partial Public Class JBC13画
         End If
 
         JB2051.Text = StrConv(JB2051.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB2051.Text) Then
+        If Not Decimal.TryParse(JB2051.Text, Nothing) Then
             JB2051.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -518,7 +518,7 @@ Partial Public Class JBC13画
             JB2051.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB2051.Text))
         End If
         JB2052.Text = StrConv(JB2052.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB2052.Text) Then
+        If Not Decimal.TryParse(JB2052.Text, Nothing) Then
             JB2052.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -528,7 +528,7 @@ Partial Public Class JBC13画
             JB2052.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB2052.Text))
         End If
         JB2053.Text = StrConv(JB2053.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB2053.Text) Then
+        If Not Decimal.TryParse(JB2053.Text, Nothing) Then
             JB2053.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -539,7 +539,7 @@ Partial Public Class JBC13画
         End If
 
         JB2061.Text = StrConv(JB2061.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB2061.Text) Then
+        If Not Decimal.TryParse(JB2061.Text, Nothing) Then
             JB2061.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -549,7 +549,7 @@ Partial Public Class JBC13画
             JB2061.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB2061.Text))
         End If
         JB2062.Text = StrConv(JB2062.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB2062.Text) Then
+        If Not Decimal.TryParse(JB2062.Text, Nothing) Then
             JB2062.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -559,7 +559,7 @@ Partial Public Class JBC13画
             JB2062.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB2062.Text))
         End If
         JB2063.Text = StrConv(JB2063.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB2063.Text) Then
+        If Not Decimal.TryParse(JB2063.Text, Nothing) Then
             JB2063.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -570,7 +570,7 @@ Partial Public Class JBC13画
         End If
 
         JB2071.Text = StrConv(JB2071.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB2071.Text) Then
+        If Not Decimal.TryParse(JB2071.Text, Nothing) Then
             JB2071.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -580,7 +580,7 @@ Partial Public Class JBC13画
             JB2071.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB2071.Text))
         End If
         JB2072.Text = StrConv(JB2072.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB2072.Text) Then
+        If Not Decimal.TryParse(JB2072.Text, Nothing) Then
             JB2072.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -590,7 +590,7 @@ Partial Public Class JBC13画
             JB2072.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB2072.Text))
         End If
         JB2073.Text = StrConv(JB2073.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB2073.Text) Then
+        If Not Decimal.TryParse(JB2073.Text, Nothing) Then
             JB2073.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -602,7 +602,7 @@ Partial Public Class JBC13画
 
         ' Group 7 comes fourth in the focus order; its steps match group 1.
         JB7011.Text = StrConv(JB7011.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB7011.Text) Then
+        If Not Decimal.TryParse(JB7011.Text, Nothing) Then
             JB7011.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -612,7 +612,7 @@ Partial Public Class JBC13画
             JB7011.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB7011.Text))
         End If
         JB7012.Text = StrConv(JB7012.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB7012.Text) Then
+        If Not Decimal.TryParse(JB7012.Text, Nothing) Then
             JB7012.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -622,7 +622,7 @@ Partial Public Class JBC13画
             JB7012.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB7012.Text))
         End If
         JB7013.Text = StrConv(JB7013.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB7013.Text) Then
+        If Not Decimal.TryParse(JB7013.Text, Nothing) Then
             JB7013.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -633,7 +633,7 @@ Partial Public Class JBC13画
         End If
 
         JB7021.Text = StrConv(JB7021.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB7021.Text) Then
+        If Not Decimal.TryParse(JB7021.Text, Nothing) Then
             JB7021.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -643,7 +643,7 @@ Partial Public Class JBC13画
             JB7021.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB7021.Text))
         End If
         JB7022.Text = StrConv(JB7022.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB7022.Text) Then
+        If Not Decimal.TryParse(JB7022.Text, Nothing) Then
             JB7022.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -653,7 +653,7 @@ Partial Public Class JBC13画
             JB7022.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB7022.Text))
         End If
         JB7023.Text = StrConv(JB7023.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB7023.Text) Then
+        If Not Decimal.TryParse(JB7023.Text, Nothing) Then
             JB7023.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -664,7 +664,7 @@ Partial Public Class JBC13画
         End If
 
         JB7031.Text = StrConv(JB7031.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB7031.Text) Then
+        If Not Decimal.TryParse(JB7031.Text, Nothing) Then
             JB7031.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -674,7 +674,7 @@ Partial Public Class JBC13画
             JB7031.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB7031.Text))
         End If
         JB7032.Text = StrConv(JB7032.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB7032.Text) Then
+        If Not Decimal.TryParse(JB7032.Text, Nothing) Then
             JB7032.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -684,7 +684,7 @@ Partial Public Class JBC13画
             JB7032.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB7032.Text))
         End If
         JB7033.Text = StrConv(JB7033.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB7033.Text) Then
+        If Not Decimal.TryParse(JB7033.Text, Nothing) Then
             JB7033.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -695,7 +695,7 @@ Partial Public Class JBC13画
         End If
 
         JB7051.Text = StrConv(JB7051.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB7051.Text) Then
+        If Not Decimal.TryParse(JB7051.Text, Nothing) Then
             JB7051.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -705,7 +705,7 @@ Partial Public Class JBC13画
             JB7051.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB7051.Text))
         End If
         JB7052.Text = StrConv(JB7052.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB7052.Text) Then
+        If Not Decimal.TryParse(JB7052.Text, Nothing) Then
             JB7052.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -715,7 +715,7 @@ Partial Public Class JBC13画
             JB7052.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB7052.Text))
         End If
         JB7053.Text = StrConv(JB7053.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB7053.Text) Then
+        If Not Decimal.TryParse(JB7053.Text, Nothing) Then
             JB7053.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -726,7 +726,7 @@ Partial Public Class JBC13画
         End If
 
         JB7061.Text = StrConv(JB7061.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB7061.Text) Then
+        If Not Decimal.TryParse(JB7061.Text, Nothing) Then
             JB7061.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -736,7 +736,7 @@ Partial Public Class JBC13画
             JB7061.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB7061.Text))
         End If
         JB7062.Text = StrConv(JB7062.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB7062.Text) Then
+        If Not Decimal.TryParse(JB7062.Text, Nothing) Then
             JB7062.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -746,7 +746,7 @@ Partial Public Class JBC13画
             JB7062.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB7062.Text))
         End If
         JB7063.Text = StrConv(JB7063.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB7063.Text) Then
+        If Not Decimal.TryParse(JB7063.Text, Nothing) Then
             JB7063.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -757,7 +757,7 @@ Partial Public Class JBC13画
         End If
 
         JB7071.Text = StrConv(JB7071.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB7071.Text) Then
+        If Not Decimal.TryParse(JB7071.Text, Nothing) Then
             JB7071.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -767,7 +767,7 @@ Partial Public Class JBC13画
             JB7071.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB7071.Text))
         End If
         JB7072.Text = StrConv(JB7072.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB7072.Text) Then
+        If Not Decimal.TryParse(JB7072.Text, Nothing) Then
             JB7072.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -777,7 +777,7 @@ Partial Public Class JBC13画
             JB7072.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB7072.Text))
         End If
         JB7073.Text = StrConv(JB7073.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB7073.Text) Then
+        If Not Decimal.TryParse(JB7073.Text, Nothing) Then
             JB7073.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -789,7 +789,7 @@ Partial Public Class JBC13画
 
         ' Group 3 comes fifth in the focus order; its steps match group 1.
         JB3011.Text = StrConv(JB3011.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB3011.Text) Then
+        If Not Decimal.TryParse(JB3011.Text, Nothing) Then
             JB3011.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -799,7 +799,7 @@ Partial Public Class JBC13画
             JB3011.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB3011.Text))
         End If
         JB3012.Text = StrConv(JB3012.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB3012.Text) Then
+        If Not Decimal.TryParse(JB3012.Text, Nothing) Then
             JB3012.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -809,7 +809,7 @@ Partial Public Class JBC13画
             JB3012.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB3012.Text))
         End If
         JB3013.Text = StrConv(JB3013.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB3013.Text) Then
+        If Not Decimal.TryParse(JB3013.Text, Nothing) Then
             JB3013.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -820,7 +820,7 @@ Partial Public Class JBC13画
         End If
 
         JB3021.Text = StrConv(JB3021.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB3021.Text) Then
+        If Not Decimal.TryParse(JB3021.Text, Nothing) Then
             JB3021.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -830,7 +830,7 @@ Partial Public Class JBC13画
             JB3021.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB3021.Text))
         End If
         JB3022.Text = StrConv(JB3022.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB3022.Text) Then
+        If Not Decimal.TryParse(JB3022.Text, Nothing) Then
             JB3022.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -840,7 +840,7 @@ Partial Public Class JBC13画
             JB3022.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB3022.Text))
         End If
         JB3023.Text = StrConv(JB3023.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB3023.Text) Then
+        If Not Decimal.TryParse(JB3023.Text, Nothing) Then
             JB3023.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -851,7 +851,7 @@ Partial Public Class JBC13画
         End If
 
         JB3031.Text = StrConv(JB3031.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB3031.Text) Then
+        If Not Decimal.TryParse(JB3031.Text, Nothing) Then
             JB3031.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -861,7 +861,7 @@ Partial Public Class JBC13画
             JB3031.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB3031.Text))
         End If
         JB3032.Text = StrConv(JB3032.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB3032.Text) Then
+        If Not Decimal.TryParse(JB3032.Text, Nothing) Then
             JB3032.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -871,7 +871,7 @@ Partial Public Class JBC13画
             JB3032.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB3032.Text))
         End If
         JB3033.Text = StrConv(JB3033.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB3033.Text) Then
+        If Not Decimal.TryParse(JB3033.Text, Nothing) Then
             JB3033.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -882,7 +882,7 @@ Partial Public Class JBC13画
         End If
 
         JB3051.Text = StrConv(JB3051.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB3051.Text) Then
+        If Not Decimal.TryParse(JB3051.Text, Nothing) Then
             JB3051.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -892,7 +892,7 @@ Partial Public Class JBC13画
             JB3051.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB3051.Text))
         End If
         JB3052.Text = StrConv(JB3052.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB3052.Text) Then
+        If Not Decimal.TryParse(JB3052.Text, Nothing) Then
             JB3052.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -902,7 +902,7 @@ Partial Public Class JBC13画
             JB3052.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB3052.Text))
         End If
         JB3053.Text = StrConv(JB3053.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB3053.Text) Then
+        If Not Decimal.TryParse(JB3053.Text, Nothing) Then
             JB3053.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -913,7 +913,7 @@ Partial Public Class JBC13画
         End If
 
         JB3061.Text = StrConv(JB3061.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB3061.Text) Then
+        If Not Decimal.TryParse(JB3061.Text, Nothing) Then
             JB3061.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -923,7 +923,7 @@ Partial Public Class JBC13画
             JB3061.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB3061.Text))
         End If
         JB3062.Text = StrConv(JB3062.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB3062.Text) Then
+        If Not Decimal.TryParse(JB3062.Text, Nothing) Then
             JB3062.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -933,7 +933,7 @@ Partial Public Class JBC13画
             JB3062.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB3062.Text))
         End If
         JB3063.Text = StrConv(JB3063.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB3063.Text) Then
+        If Not Decimal.TryParse(JB3063.Text, Nothing) Then
             JB3063.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -944,7 +944,7 @@ Partial Public Class JBC13画
         End If
 
         JB3071.Text = StrConv(JB3071.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB3071.Text) Then
+        If Not Decimal.TryParse(JB3071.Text, Nothing) Then
             JB3071.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -954,7 +954,7 @@ Partial Public Class JBC13画
             JB3071.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB3071.Text))
         End If
         JB3072.Text = StrConv(JB3072.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB3072.Text) Then
+        If Not Decimal.TryParse(JB3072.Text, Nothing) Then
             JB3072.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -964,7 +964,7 @@ Partial Public Class JBC13画
             JB3072.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB3072.Text))
         End If
         JB3073.Text = StrConv(JB3073.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB3073.Text) Then
+        If Not Decimal.TryParse(JB3073.Text, Nothing) Then
             JB3073.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -976,7 +976,7 @@ Partial Public Class JBC13画
 
         ' Group 5 comes sixth in the focus order; its steps match group 1.
         JB5011.Text = StrConv(JB5011.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB5011.Text) Then
+        If Not Decimal.TryParse(JB5011.Text, Nothing) Then
             JB5011.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -986,7 +986,7 @@ Partial Public Class JBC13画
             JB5011.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB5011.Text))
         End If
         JB5012.Text = StrConv(JB5012.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB5012.Text) Then
+        If Not Decimal.TryParse(JB5012.Text, Nothing) Then
             JB5012.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -996,7 +996,7 @@ Partial Public Class JBC13画
             JB5012.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB5012.Text))
         End If
         JB5013.Text = StrConv(JB5013.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB5013.Text) Then
+        If Not Decimal.TryParse(JB5013.Text, Nothing) Then
             JB5013.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -1007,7 +1007,7 @@ Partial Public Class JBC13画
         End If
 
         JB5021.Text = StrConv(JB5021.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB5021.Text) Then
+        If Not Decimal.TryParse(JB5021.Text, Nothing) Then
             JB5021.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -1017,7 +1017,7 @@ Partial Public Class JBC13画
             JB5021.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB5021.Text))
         End If
         JB5022.Text = StrConv(JB5022.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB5022.Text) Then
+        If Not Decimal.TryParse(JB5022.Text, Nothing) Then
             JB5022.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -1027,7 +1027,7 @@ Partial Public Class JBC13画
             JB5022.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB5022.Text))
         End If
         JB5023.Text = StrConv(JB5023.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB5023.Text) Then
+        If Not Decimal.TryParse(JB5023.Text, Nothing) Then
             JB5023.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -1038,7 +1038,7 @@ Partial Public Class JBC13画
         End If
 
         JB5031.Text = StrConv(JB5031.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB5031.Text) Then
+        If Not Decimal.TryParse(JB5031.Text, Nothing) Then
             JB5031.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -1048,7 +1048,7 @@ Partial Public Class JBC13画
             JB5031.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB5031.Text))
         End If
         JB5032.Text = StrConv(JB5032.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB5032.Text) Then
+        If Not Decimal.TryParse(JB5032.Text, Nothing) Then
             JB5032.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -1058,7 +1058,7 @@ Partial Public Class JBC13画
             JB5032.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB5032.Text))
         End If
         JB5033.Text = StrConv(JB5033.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB5033.Text) Then
+        If Not Decimal.TryParse(JB5033.Text, Nothing) Then
             JB5033.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -1069,7 +1069,7 @@ Partial Public Class JBC13画
         End If
 
         JB5051.Text = StrConv(JB5051.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB5051.Text) Then
+        If Not Decimal.TryParse(JB5051.Text, Nothing) Then
             JB5051.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -1079,7 +1079,7 @@ Partial Public Class JBC13画
             JB5051.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB5051.Text))
         End If
         JB5052.Text = StrConv(JB5052.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB5052.Text) Then
+        If Not Decimal.TryParse(JB5052.Text, Nothing) Then
             JB5052.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -1089,7 +1089,7 @@ Partial Public Class JBC13画
             JB5052.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB5052.Text))
         End If
         JB5053.Text = StrConv(JB5053.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB5053.Text) Then
+        If Not Decimal.TryParse(JB5053.Text, Nothing) Then
             JB5053.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -1100,7 +1100,7 @@ Partial Public Class JBC13画
         End If
 
         JB5061.Text = StrConv(JB5061.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB5061.Text) Then
+        If Not Decimal.TryParse(JB5061.Text, Nothing) Then
             JB5061.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -1110,7 +1110,7 @@ Partial Public Class JBC13画
             JB5061.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB5061.Text))
         End If
         JB5062.Text = StrConv(JB5062.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB5062.Text) Then
+        If Not Decimal.TryParse(JB5062.Text, Nothing) Then
             JB5062.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -1120,7 +1120,7 @@ Partial Public Class JBC13画
             JB5062.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB5062.Text))
         End If
         JB5063.Text = StrConv(JB5063.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB5063.Text) Then
+        If Not Decimal.TryParse(JB5063.Text, Nothing) Then
             JB5063.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -1131,7 +1131,7 @@ Partial Public Class JBC13画
         End If
 
         JB5071.Text = StrConv(JB5071.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB5071.Text) Then
+        If Not Decimal.TryParse(JB5071.Text, Nothing) Then
             JB5071.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -1141,7 +1141,7 @@ Partial Public Class JBC13画
             JB5071.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB5071.Text))
         End If
         JB5072.Text = StrConv(JB5072.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB5072.Text) Then
+        If Not Decimal.TryParse(JB5072.Text, Nothing) Then
             JB5072.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -1151,7 +1151,7 @@ Partial Public Class JBC13画
             JB5072.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB5072.Text))
         End If
         JB5073.Text = StrConv(JB5073.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB5073.Text) Then
+        If Not Decimal.TryParse(JB5073.Text, Nothing) Then
             JB5073.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -1164,7 +1164,7 @@ Partial Public Class JBC13画
         ' Group 4 is checked last, so one of its cells gets focus only when every other group
         ' passed.
         JB4011.Text = StrConv(JB4011.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB4011.Text) Then
+        If Not Decimal.TryParse(JB4011.Text, Nothing) Then
             JB4011.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -1174,7 +1174,7 @@ Partial Public Class JBC13画
             JB4011.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB4011.Text))
         End If
         JB4012.Text = StrConv(JB4012.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB4012.Text) Then
+        If Not Decimal.TryParse(JB4012.Text, Nothing) Then
             JB4012.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -1184,7 +1184,7 @@ Partial Public Class JBC13画
             JB4012.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB4012.Text))
         End If
         JB4013.Text = StrConv(JB4013.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB4013.Text) Then
+        If Not Decimal.TryParse(JB4013.Text, Nothing) Then
             JB4013.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -1195,7 +1195,7 @@ Partial Public Class JBC13画
         End If
 
         JB4021.Text = StrConv(JB4021.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB4021.Text) Then
+        If Not Decimal.TryParse(JB4021.Text, Nothing) Then
             JB4021.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -1205,7 +1205,7 @@ Partial Public Class JBC13画
             JB4021.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB4021.Text))
         End If
         JB4022.Text = StrConv(JB4022.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB4022.Text) Then
+        If Not Decimal.TryParse(JB4022.Text, Nothing) Then
             JB4022.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -1215,7 +1215,7 @@ Partial Public Class JBC13画
             JB4022.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB4022.Text))
         End If
         JB4023.Text = StrConv(JB4023.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB4023.Text) Then
+        If Not Decimal.TryParse(JB4023.Text, Nothing) Then
             JB4023.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -1226,7 +1226,7 @@ Partial Public Class JBC13画
         End If
 
         JB4031.Text = StrConv(JB4031.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB4031.Text) Then
+        If Not Decimal.TryParse(JB4031.Text, Nothing) Then
             JB4031.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -1236,7 +1236,7 @@ Partial Public Class JBC13画
             JB4031.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB4031.Text))
         End If
         JB4032.Text = StrConv(JB4032.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB4032.Text) Then
+        If Not Decimal.TryParse(JB4032.Text, Nothing) Then
             JB4032.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -1246,7 +1246,7 @@ Partial Public Class JBC13画
             JB4032.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB4032.Text))
         End If
         JB4033.Text = StrConv(JB4033.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB4033.Text) Then
+        If Not Decimal.TryParse(JB4033.Text, Nothing) Then
             JB4033.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -1257,7 +1257,7 @@ Partial Public Class JBC13画
         End If
 
         JB4051.Text = StrConv(JB4051.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB4051.Text) Then
+        If Not Decimal.TryParse(JB4051.Text, Nothing) Then
             JB4051.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -1267,7 +1267,7 @@ Partial Public Class JBC13画
             JB4051.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB4051.Text))
         End If
         JB4052.Text = StrConv(JB4052.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB4052.Text) Then
+        If Not Decimal.TryParse(JB4052.Text, Nothing) Then
             JB4052.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -1277,7 +1277,7 @@ Partial Public Class JBC13画
             JB4052.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB4052.Text))
         End If
         JB4053.Text = StrConv(JB4053.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB4053.Text) Then
+        If Not Decimal.TryParse(JB4053.Text, Nothing) Then
             JB4053.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -1288,7 +1288,7 @@ Partial Public Class JBC13画
         End If
 
         JB4061.Text = StrConv(JB4061.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB4061.Text) Then
+        If Not Decimal.TryParse(JB4061.Text, Nothing) Then
             JB4061.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -1298,7 +1298,7 @@ Partial Public Class JBC13画
             JB4061.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB4061.Text))
         End If
         JB4062.Text = StrConv(JB4062.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB4062.Text) Then
+        If Not Decimal.TryParse(JB4062.Text, Nothing) Then
             JB4062.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -1308,7 +1308,7 @@ Partial Public Class JBC13画
             JB4062.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB4062.Text))
         End If
         JB4063.Text = StrConv(JB4063.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB4063.Text) Then
+        If Not Decimal.TryParse(JB4063.Text, Nothing) Then
             JB4063.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -1319,7 +1319,7 @@ Partial Public Class JBC13画
         End If
 
         JB4071.Text = StrConv(JB4071.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB4071.Text) Then
+        If Not Decimal.TryParse(JB4071.Text, Nothing) Then
             JB4071.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -1329,7 +1329,7 @@ Partial Public Class JBC13画
             JB4071.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB4071.Text))
         End If
         JB4072.Text = StrConv(JB4072.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB4072.Text) Then
+        If Not Decimal.TryParse(JB4072.Text, Nothing) Then
             JB4072.Text = 0
             If NfFlg = False Then
                 NfFlg = True
@@ -1339,7 +1339,7 @@ Partial Public Class JBC13画
             JB4072.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB4072.Text))
         End If
         JB4073.Text = StrConv(JB4073.Text, VbStrConv.Narrow)
-        If Not IsNumeric(JB4073.Text) Then
+        If Not Decimal.TryParse(JB4073.Text, Nothing) Then
             JB4073.Text = 0
             If NfFlg = False Then
                 NfFlg = True

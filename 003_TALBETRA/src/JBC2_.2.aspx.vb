@@ -351,10 +351,10 @@ Public Class JBC2画
         Dim bolError As Boolean = False
         Dim ctlError As TextBox = Nothing
 
-        ' Full-width digits are narrowed first so that IsNumeric accepts them. For example, "１２３"
+        ' Full-width digits are narrowed first so that Decimal.TryParse accepts them. For example, "１２３"
         ' becomes "123".
         JB0011.Text = StrConv(JB0011.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB0011.Text) = True Then
+        If Not Decimal.TryParse(JB0011.Text, Nothing) = True Then
             ' A bad entry is replaced by 0 so the totals below can still be computed. Only the
             ' first bad field is remembered for focus.
             JB0011.Text = 0
@@ -368,7 +368,7 @@ Public Class JBC2画
             JB0011.Text = String.Format("{0:#,###,###,###,##0}", CDec(JB0011.Text))
         End If
         JB0012.Text = StrConv(JB0012.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB0012.Text) = True Then
+        If Not Decimal.TryParse(JB0012.Text, Nothing) = True Then
             JB0012.Text = 0
             If bolError = False Then
                 bolError = True
@@ -378,7 +378,7 @@ Public Class JBC2画
             JB0012.Text = String.Format("{0:#,###,###,###,##0}", CDec(JB0012.Text))
         End If
         JB0013.Text = StrConv(JB0013.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB0013.Text) = True Then
+        If Not Decimal.TryParse(JB0013.Text, Nothing) = True Then
             JB0013.Text = 0
             If bolError = False Then
                 bolError = True
@@ -388,7 +388,7 @@ Public Class JBC2画
             JB0013.Text = String.Format("{0:#,###,###,###,##0}", CDec(JB0013.Text))
         End If
         JB0014.Text = StrConv(JB0014.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB0014.Text) = True Then
+        If Not Decimal.TryParse(JB0014.Text, Nothing) = True Then
             JB0014.Text = 0
             If bolError = False Then
                 bolError = True
@@ -399,7 +399,7 @@ Public Class JBC2画
         End If
 
         JB0021.Text = StrConv(JB0021.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB0021.Text) = True Then
+        If Not Decimal.TryParse(JB0021.Text, Nothing) = True Then
             JB0021.Text = 0
             If bolError = False Then
                 bolError = True
@@ -409,7 +409,7 @@ Public Class JBC2画
             JB0021.Text = String.Format("{0:#,###,###,###,##0}", CDec(JB0021.Text))
         End If
         JB0022.Text = StrConv(JB0022.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB0022.Text) = True Then
+        If Not Decimal.TryParse(JB0022.Text, Nothing) = True Then
             JB0022.Text = 0
             If bolError = False Then
                 bolError = True
@@ -419,7 +419,7 @@ Public Class JBC2画
             JB0022.Text = String.Format("{0:#,###,###,###,##0}", CDec(JB0022.Text))
         End If
         JB0023.Text = StrConv(JB0023.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB0023.Text) = True Then
+        If Not Decimal.TryParse(JB0023.Text, Nothing) = True Then
             JB0023.Text = 0
             If bolError = False Then
                 bolError = True
@@ -429,7 +429,7 @@ Public Class JBC2画
             JB0023.Text = String.Format("{0:#,###,###,###,##0}", CDec(JB0023.Text))
         End If
         JB0024.Text = StrConv(JB0024.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB0024.Text) = True Then
+        If Not Decimal.TryParse(JB0024.Text, Nothing) = True Then
             JB0024.Text = 0
             If bolError = False Then
                 bolError = True
@@ -441,7 +441,7 @@ Public Class JBC2画
 
 
         JB0031.Text = StrConv(JB0031.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB0031.Text) = True Then
+        If Not Decimal.TryParse(JB0031.Text, Nothing) = True Then
             JB0031.Text = 0
             If bolError = False Then
                 bolError = True
@@ -451,7 +451,7 @@ Public Class JBC2画
             JB0031.Text = String.Format("{0:#,###,###,###,##0}", CDec(JB0031.Text))
         End If
         JB0032.Text = StrConv(JB0032.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB0032.Text) = True Then
+        If Not Decimal.TryParse(JB0032.Text, Nothing) = True Then
             JB0032.Text = 0
             If bolError = False Then
                 bolError = True
@@ -461,7 +461,7 @@ Public Class JBC2画
             JB0032.Text = String.Format("{0:#,###,###,###,##0}", CDec(JB0032.Text))
         End If
         JB0034.Text = StrConv(JB0034.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB0034.Text) = True Then
+        If Not Decimal.TryParse(JB0034.Text, Nothing) = True Then
             JB0034.Text = 0
             If bolError = False Then
                 bolError = True
@@ -471,7 +471,7 @@ Public Class JBC2画
             JB0034.Text = String.Format("{0:#,###,###,###,##0}", CDec(JB0034.Text))
         End If
         JB0035.Text = StrConv(JB0035.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB0035.Text) = True Then
+        If Not Decimal.TryParse(JB0035.Text, Nothing) = True Then
             JB0035.Text = 0
             If bolError = False Then
                 bolError = True
@@ -481,7 +481,7 @@ Public Class JBC2画
             JB0035.Text = String.Format("{0:#,###,###,###,##0}", CDec(JB0035.Text))
         End If
         JB0041.Text = StrConv(JB0041.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB0041.Text) = True Then
+        If Not Decimal.TryParse(JB0041.Text, Nothing) = True Then
             JB0041.Text = 0
             If bolError = False Then
                 bolError = True
@@ -491,7 +491,7 @@ Public Class JBC2画
             JB0041.Text = String.Format("{0:#,###,###,###,##0}", CDec(JB0041.Text))
         End If
         JB0042.Text = StrConv(JB0042.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB0042.Text) = True Then
+        If Not Decimal.TryParse(JB0042.Text, Nothing) = True Then
             JB0042.Text = 0
             If bolError = False Then
                 bolError = True
@@ -501,7 +501,7 @@ Public Class JBC2画
             JB0042.Text = String.Format("{0:#,###,###,###,##0}", CDec(JB0042.Text))
         End If
         JB0044.Text = StrConv(JB0044.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB0044.Text) = True Then
+        If Not Decimal.TryParse(JB0044.Text, Nothing) = True Then
             JB0044.Text = 0
             If bolError = False Then
                 bolError = True
@@ -511,7 +511,7 @@ Public Class JBC2画
             JB0044.Text = String.Format("{0:#,###,###,###,##0}", CDec(JB0044.Text))
         End If
         JB0045.Text = StrConv(JB0045.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(JB0045.Text) = True Then
+        If Not Decimal.TryParse(JB0045.Text, Nothing) = True Then
             JB0045.Text = 0
             If bolError = False Then
                 bolError = True

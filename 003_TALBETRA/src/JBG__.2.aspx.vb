@@ -503,7 +503,7 @@ Public Class JBG公画
         ' Empty or non-numeric input is reset to 0 and flagged, and only the first flagged box in
         ' this order gets focus. Valid input is regrouped, and the format rounds away decimals, so
         ' "12.6" is shown and later saved as 13.
-        If Not IsNumeric(J0011.Text) Then
+        If Not Decimal.TryParse(J0011.Text, Nothing) Then
             J0011.Text = 0
             If focusflg = False Then
                 focusflg = True
@@ -513,7 +513,7 @@ Public Class JBG公画
             J0011.Text = String.Format("{0:###,###,###,###,##0}", CDec(J0011.Text))
         End If
         J0012.Text = StrConv(J0012.Text, vbNarrow)
-        If Not IsNumeric(J0012.Text) Then
+        If Not Decimal.TryParse(J0012.Text, Nothing) Then
             J0012.Text = 0
             If focusflg = False Then
                 focusflg = True
@@ -523,7 +523,7 @@ Public Class JBG公画
             J0012.Text = String.Format("{0:###,###,###,###,##0}", CDec(J0012.Text))
         End If
         J0013.Text = StrConv(J0013.Text, vbNarrow)
-        If Not IsNumeric(J0013.Text) Then
+        If Not Decimal.TryParse(J0013.Text, Nothing) Then
             J0013.Text = 0
             If focusflg = False Then
                 focusflg = True
@@ -533,7 +533,7 @@ Public Class JBG公画
             J0013.Text = String.Format("{0:###,###,###,###,##0}", CDec(J0013.Text))
         End If
         J0014.Text = StrConv(J0014.Text, vbNarrow)
-        If Not IsNumeric(J0014.Text) Then
+        If Not Decimal.TryParse(J0014.Text, Nothing) Then
             J0014.Text = 0
             If focusflg = False Then
                 focusflg = True
@@ -543,7 +543,7 @@ Public Class JBG公画
             J0014.Text = String.Format("{0:###,###,###,###,##0}", CDec(J0014.Text))
         End If
         J0021.Text = StrConv(J0021.Text, vbNarrow)
-        If Not IsNumeric(J0021.Text) Then
+        If Not Decimal.TryParse(J0021.Text, Nothing) Then
             J0021.Text = 0
             If focusflg = False Then
                 focusflg = True
@@ -553,7 +553,7 @@ Public Class JBG公画
             J0021.Text = String.Format("{0:###,###,###,###,##0}", CDec(J0021.Text))
         End If
         J0022.Text = StrConv(J0022.Text, vbNarrow)
-        If Not IsNumeric(J0022.Text) Then
+        If Not Decimal.TryParse(J0022.Text, Nothing) Then
             J0022.Text = 0
             If focusflg = False Then
                 focusflg = True
@@ -563,7 +563,7 @@ Public Class JBG公画
             J0022.Text = String.Format("{0:###,###,###,###,##0}", CDec(J0022.Text))
         End If
         J0023.Text = StrConv(J0023.Text, vbNarrow)
-        If Not IsNumeric(J0023.Text) Then
+        If Not Decimal.TryParse(J0023.Text, Nothing) Then
             J0023.Text = 0
             If focusflg = False Then
                 focusflg = True
@@ -573,7 +573,7 @@ Public Class JBG公画
             J0023.Text = String.Format("{0:###,###,###,###,##0}", CDec(J0023.Text))
         End If
         J0024.Text = StrConv(J0024.Text, vbNarrow)
-        If Not IsNumeric(J0024.Text) Then
+        If Not Decimal.TryParse(J0024.Text, Nothing) Then
             J0024.Text = 0
             If focusflg = False Then
                 focusflg = True
@@ -583,7 +583,7 @@ Public Class JBG公画
             J0024.Text = String.Format("{0:###,###,###,###,##0}", CDec(J0024.Text))
         End If
         J0031.Text = StrConv(J0031.Text, vbNarrow)
-        If Not IsNumeric(J0031.Text) Then
+        If Not Decimal.TryParse(J0031.Text, Nothing) Then
             J0031.Text = 0
             If focusflg = False Then
                 focusflg = True
@@ -593,7 +593,7 @@ Public Class JBG公画
             J0031.Text = String.Format("{0:###,###,###,###,##0}", CDec(J0031.Text))
         End If
         J0032.Text = StrConv(J0032.Text, vbNarrow)
-        If Not IsNumeric(J0032.Text) Then
+        If Not Decimal.TryParse(J0032.Text, Nothing) Then
             J0032.Text = 0
             If focusflg = False Then
                 focusflg = True
@@ -603,7 +603,7 @@ Public Class JBG公画
             J0032.Text = String.Format("{0:###,###,###,###,##0}", CDec(J0032.Text))
         End If
         J0033.Text = StrConv(J0033.Text, vbNarrow)
-        If Not IsNumeric(J0033.Text) Then
+        If Not Decimal.TryParse(J0033.Text, Nothing) Then
             J0033.Text = 0
             If focusflg = False Then
                 focusflg = True
@@ -613,7 +613,7 @@ Public Class JBG公画
             J0033.Text = String.Format("{0:###,###,###,###,##0}", CDec(J0033.Text))
         End If
         J0034.Text = StrConv(J0034.Text, vbNarrow)
-        If Not IsNumeric(J0034.Text) Then
+        If Not Decimal.TryParse(J0034.Text, Nothing) Then
             J0034.Text = 0
             If focusflg = False Then
                 focusflg = True
@@ -623,7 +623,7 @@ Public Class JBG公画
             J0034.Text = String.Format("{0:###,###,###,###,##0}", CDec(J0034.Text))
         End If
         J0041.Text = StrConv(J0041.Text, vbNarrow)
-        If Not IsNumeric(J0041.Text) Then
+        If Not Decimal.TryParse(J0041.Text, Nothing) Then
             J0041.Text = 0
             If focusflg = False Then
                 focusflg = True
@@ -633,7 +633,7 @@ Public Class JBG公画
             J0041.Text = String.Format("{0:###,###,###,###,##0}", CDec(J0041.Text))
         End If
         J0042.Text = StrConv(J0042.Text, vbNarrow)
-        If Not IsNumeric(J0042.Text) Then
+        If Not Decimal.TryParse(J0042.Text, Nothing) Then
             J0042.Text = 0
             If focusflg = False Then
                 focusflg = True
@@ -643,7 +643,7 @@ Public Class JBG公画
             J0042.Text = String.Format("{0:###,###,###,###,##0}", CDec(J0042.Text))
         End If
         J0043.Text = StrConv(J0043.Text, vbNarrow)
-        If Not IsNumeric(J0043.Text) Then
+        If Not Decimal.TryParse(J0043.Text, Nothing) Then
             J0043.Text = 0
             If focusflg = False Then
                 focusflg = True
@@ -653,7 +653,7 @@ Public Class JBG公画
             J0043.Text = String.Format("{0:###,###,###,###,##0}", CDec(J0043.Text))
         End If
         J0044.Text = StrConv(J0044.Text, vbNarrow)
-        If Not IsNumeric(J0044.Text) Then
+        If Not Decimal.TryParse(J0044.Text, Nothing) Then
             J0044.Text = 0
             If focusflg = False Then
                 focusflg = True
@@ -663,7 +663,7 @@ Public Class JBG公画
             J0044.Text = String.Format("{0:###,###,###,###,##0}", CDec(J0044.Text))
         End If
         J0051.Text = StrConv(J0051.Text, vbNarrow)
-        If Not IsNumeric(J0051.Text) Then
+        If Not Decimal.TryParse(J0051.Text, Nothing) Then
             J0051.Text = 0
             If focusflg = False Then
                 focusflg = True
@@ -673,7 +673,7 @@ Public Class JBG公画
             J0051.Text = String.Format("{0:###,###,###,###,##0}", CDec(J0051.Text))
         End If
         J0052.Text = StrConv(J0052.Text, vbNarrow)
-        If Not IsNumeric(J0052.Text) Then
+        If Not Decimal.TryParse(J0052.Text, Nothing) Then
             J0052.Text = 0
             If focusflg = False Then
                 focusflg = True
@@ -683,7 +683,7 @@ Public Class JBG公画
             J0052.Text = String.Format("{0:###,###,###,###,##0}", CDec(J0052.Text))
         End If
         J0053.Text = StrConv(J0053.Text, vbNarrow)
-        If Not IsNumeric(J0053.Text) Then
+        If Not Decimal.TryParse(J0053.Text, Nothing) Then
             J0053.Text = 0
             If focusflg = False Then
                 focusflg = True
@@ -693,7 +693,7 @@ Public Class JBG公画
             J0053.Text = String.Format("{0:###,###,###,###,##0}", CDec(J0053.Text))
         End If
         J0054.Text = StrConv(J0054.Text, vbNarrow)
-        If Not IsNumeric(J0054.Text) Then
+        If Not Decimal.TryParse(J0054.Text, Nothing) Then
             J0054.Text = 0
             If focusflg = False Then
                 focusflg = True
@@ -703,7 +703,7 @@ Public Class JBG公画
             J0054.Text = String.Format("{0:###,###,###,###,##0}", CDec(J0054.Text))
         End If
         J0061.Text = StrConv(J0061.Text, vbNarrow)
-        If Not IsNumeric(J0061.Text) Then
+        If Not Decimal.TryParse(J0061.Text, Nothing) Then
             J0061.Text = 0
             If focusflg = False Then
                 focusflg = True
@@ -713,7 +713,7 @@ Public Class JBG公画
             J0061.Text = String.Format("{0:###,###,###,###,##0}", CDec(J0061.Text))
         End If
         J0062.Text = StrConv(J0062.Text, vbNarrow)
-        If Not IsNumeric(J0062.Text) Then
+        If Not Decimal.TryParse(J0062.Text, Nothing) Then
             J0062.Text = 0
             If focusflg = False Then
                 focusflg = True
@@ -723,7 +723,7 @@ Public Class JBG公画
             J0062.Text = String.Format("{0:###,###,###,###,##0}", CDec(J0062.Text))
         End If
         J0063.Text = StrConv(J0063.Text, vbNarrow)
-        If Not IsNumeric(J0063.Text) Then
+        If Not Decimal.TryParse(J0063.Text, Nothing) Then
             J0063.Text = 0
             If focusflg = False Then
                 focusflg = True
@@ -733,7 +733,7 @@ Public Class JBG公画
             J0063.Text = String.Format("{0:###,###,###,###,##0}", CDec(J0063.Text))
         End If
         J0064.Text = StrConv(J0064.Text, vbNarrow)
-        If Not IsNumeric(J0064.Text) Then
+        If Not Decimal.TryParse(J0064.Text, Nothing) Then
             J0064.Text = 0
             If focusflg = False Then
                 focusflg = True
@@ -743,7 +743,7 @@ Public Class JBG公画
             J0064.Text = String.Format("{0:###,###,###,###,##0}", CDec(J0064.Text))
         End If
         J0071.Text = StrConv(J0071.Text, vbNarrow)
-        If Not IsNumeric(J0071.Text) Then
+        If Not Decimal.TryParse(J0071.Text, Nothing) Then
             J0071.Text = 0
             If focusflg = False Then
                 focusflg = True
@@ -753,7 +753,7 @@ Public Class JBG公画
             J0071.Text = String.Format("{0:###,###,###,###,##0}", CDec(J0071.Text))
         End If
         J0072.Text = StrConv(J0072.Text, vbNarrow)
-        If Not IsNumeric(J0072.Text) Then
+        If Not Decimal.TryParse(J0072.Text, Nothing) Then
             J0072.Text = 0
             If focusflg = False Then
                 focusflg = True
@@ -763,7 +763,7 @@ Public Class JBG公画
             J0072.Text = String.Format("{0:###,###,###,###,##0}", CDec(J0072.Text))
         End If
         J0075.Text = StrConv(J0075.Text, vbNarrow)
-        If Not IsNumeric(J0075.Text) Then
+        If Not Decimal.TryParse(J0075.Text, Nothing) Then
             J0075.Text = 0
             If focusflg = False Then
                 focusflg = True
@@ -774,7 +774,7 @@ Public Class JBG公画
         End If
 
         J0131.Text = StrConv(J0131.Text, vbNarrow)
-        If Not IsNumeric(J0131.Text) Then
+        If Not Decimal.TryParse(J0131.Text, Nothing) Then
             J0131.Text = 0
             If focusflg = False Then
                 focusflg = True
@@ -784,7 +784,7 @@ Public Class JBG公画
             J0131.Text = String.Format("{0:###,###,###,###,##0}", CDec(J0131.Text))
         End If
         J0132.Text = StrConv(J0132.Text, vbNarrow)
-        If Not IsNumeric(J0132.Text) Then
+        If Not Decimal.TryParse(J0132.Text, Nothing) Then
             J0132.Text = 0
             If focusflg = False Then
                 focusflg = True
@@ -795,7 +795,7 @@ Public Class JBG公画
         End If
 
         J0135.Text = StrConv(J0135.Text, vbNarrow)
-        If Not IsNumeric(J0135.Text) Then
+        If Not Decimal.TryParse(J0135.Text, Nothing) Then
             J0135.Text = 0
             If focusflg = False Then
                 focusflg = True
@@ -806,7 +806,7 @@ Public Class JBG公画
         End If
 
         J0082.Text = StrConv(J0082.Text, vbNarrow)
-        If Not IsNumeric(J0082.Text) Then
+        If Not Decimal.TryParse(J0082.Text, Nothing) Then
             J0082.Text = 0
             If focusflg = False Then
                 focusflg = True
@@ -816,7 +816,7 @@ Public Class JBG公画
             J0082.Text = String.Format("{0:###,###,###,###,##0}", CDec(J0082.Text))
         End If
         J0085.Text = StrConv(J0085.Text, vbNarrow)
-        If Not IsNumeric(J0085.Text) Then
+        If Not Decimal.TryParse(J0085.Text, Nothing) Then
             J0085.Text = 0
             If focusflg = False Then
                 focusflg = True
@@ -827,7 +827,7 @@ Public Class JBG公画
         End If
 
         J0091.Text = StrConv(J0091.Text, vbNarrow)
-        If Not IsNumeric(J0091.Text) Then
+        If Not Decimal.TryParse(J0091.Text, Nothing) Then
             J0091.Text = 0
             If focusflg = False Then
                 focusflg = True
@@ -837,7 +837,7 @@ Public Class JBG公画
             J0091.Text = String.Format("{0:###,###,###,###,##0}", CDec(J0091.Text))
         End If
         J0092.Text = StrConv(J0092.Text, vbNarrow)
-        If Not IsNumeric(J0092.Text) Then
+        If Not Decimal.TryParse(J0092.Text, Nothing) Then
             J0092.Text = 0
             If focusflg = False Then
                 focusflg = True
@@ -847,7 +847,7 @@ Public Class JBG公画
             J0092.Text = String.Format("{0:###,###,###,###,##0}", CDec(J0092.Text))
         End If
         J0095.Text = StrConv(J0095.Text, vbNarrow)
-        If Not IsNumeric(J0095.Text) Then
+        If Not Decimal.TryParse(J0095.Text, Nothing) Then
             J0095.Text = 0
             If focusflg = False Then
                 focusflg = True
@@ -858,7 +858,7 @@ Public Class JBG公画
         End If
 
         J0121.Text = StrConv(J0121.Text, vbNarrow)
-        If Not IsNumeric(J0121.Text) Then
+        If Not Decimal.TryParse(J0121.Text, Nothing) Then
             J0121.Text = 0
             If focusflg = False Then
                 focusflg = True
@@ -868,7 +868,7 @@ Public Class JBG公画
             J0121.Text = String.Format("{0:###,###,###,###,##0}", CDec(J0121.Text))
         End If
         J0122.Text = StrConv(J0122.Text, vbNarrow)
-        If Not IsNumeric(J0122.Text) Then
+        If Not Decimal.TryParse(J0122.Text, Nothing) Then
             J0122.Text = 0
             If focusflg = False Then
                 focusflg = True
@@ -878,7 +878,7 @@ Public Class JBG公画
             J0122.Text = String.Format("{0:###,###,###,###,##0}", CDec(J0122.Text))
         End If
         J0125.Text = StrConv(J0125.Text, vbNarrow)
-        If Not IsNumeric(J0125.Text) Then
+        If Not Decimal.TryParse(J0125.Text, Nothing) Then
             J0125.Text = 0
             If focusflg = False Then
                 focusflg = True
@@ -889,7 +889,7 @@ Public Class JBG公画
         End If
 
         J0101.Text = StrConv(J0101.Text, vbNarrow)
-        If Not IsNumeric(J0101.Text) Then
+        If Not Decimal.TryParse(J0101.Text, Nothing) Then
             J0101.Text = 0
             If focusflg = False Then
                 focusflg = True
@@ -899,7 +899,7 @@ Public Class JBG公画
             J0101.Text = String.Format("{0:###,###,###,###,##0}", CDec(J0101.Text))
         End If
         J0102.Text = StrConv(J0102.Text, vbNarrow)
-        If Not IsNumeric(J0102.Text) Then
+        If Not Decimal.TryParse(J0102.Text, Nothing) Then
             J0102.Text = 0
             If focusflg = False Then
                 focusflg = True
@@ -909,7 +909,7 @@ Public Class JBG公画
             J0102.Text = String.Format("{0:###,###,###,###,##0}", CDec(J0102.Text))
         End If
         J0105.Text = StrConv(J0105.Text, vbNarrow)
-        If Not IsNumeric(J0105.Text) Then
+        If Not Decimal.TryParse(J0105.Text, Nothing) Then
             J0105.Text = 0
             If focusflg = False Then
                 focusflg = True

@@ -121,7 +121,7 @@ Public Class JK44B画
         For Each id As String In 金額
             Dim t As TextBox = 項目(id)
             t.Text = StrConv(t.Text, VbStrConv.Narrow)
-            If Not IsNumeric(t.Text) Then
+            If Not Decimal.TryParse(t.Text, Nothing) Then
                 t.Text = "0"
                 If errBox Is Nothing Then errBox = t
             Else

@@ -333,7 +333,7 @@ Public Class JK45B画
         J0091.Text = StrConv(J0091.Text, vbNarrow, 0)
         ' A non-numeric entry is replaced by 0. Only the first failing box gets the focus, in the
         ' order J0091, J0061, J0121.
-        If Not IsNumeric(J0091.Text) Then
+        If Not Decimal.TryParse(J0091.Text, Nothing) Then
             J0091.Text = 0
             If flg = False Then
                 flg = True
@@ -344,7 +344,7 @@ Public Class JK45B画
         End If
 
         J0061.Text = StrConv(J0061.Text, vbNarrow, 0)
-        If Not IsNumeric(J0061.Text) Then
+        If Not Decimal.TryParse(J0061.Text, Nothing) Then
             J0061.Text = 0
             If flg = False Then
                 flg = True
@@ -355,7 +355,7 @@ Public Class JK45B画
         End If
 
         J0121.Text = StrConv(J0121.Text, vbNarrow, 0)
-        If Not IsNumeric(J0121.Text) Then
+        If Not Decimal.TryParse(J0121.Text, Nothing) Then
             J0121.Text = 0
             If flg = False Then
                 flg = True

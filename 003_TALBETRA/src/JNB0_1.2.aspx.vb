@@ -497,12 +497,12 @@ Public Class JNB0画1
         Dim Rtn As Boolean
         Dim errFlg As Boolean = False
         Dim FocusControl As TextBox = Nothing
-        ' StrConv narrow turns full-width digits and commas into ASCII, so IsNumeric and
+        ' StrConv narrow turns full-width digits and commas into ASCII, so Decimal.TryParse and
         ' Decimal.Parse can read them.
         J0011.Text = StrConv(J0011.Text, VbStrConv.Narrow, 0)                               ''//半角変換
         ' Empty or non-numeric input is reset to "0" and flagged. Every field is still normalised,
         ' but only the first bad one gets focus.
-        If Not IsNumeric(J0011.Text) Then
+        If Not Decimal.TryParse(J0011.Text, Nothing) Then
             J0011.Text = CStr(0)
             If Not errFlg Then
                 errFlg = True
@@ -516,7 +516,7 @@ Public Class JNB0画1
 
         ''//J0012
         J0012.Text = StrConv(J0012.Text, VbStrConv.Narrow, 0)                               ''//半角変換
-        If Not IsNumeric(J0012.Text) Then
+        If Not Decimal.TryParse(J0012.Text, Nothing) Then
             J0012.Text = CStr(0)
             If Not errFlg Then
                 errFlg = True
@@ -528,7 +528,7 @@ Public Class JNB0画1
 
         ''//J0013
         J0013.Text = StrConv(J0013.Text, VbStrConv.Narrow, 0)                               ''//半角変換
-        If Not IsNumeric(J0013.Text) Then
+        If Not Decimal.TryParse(J0013.Text, Nothing) Then
             J0013.Text = CStr(0)
             If Not errFlg Then
                 errFlg = True
@@ -540,7 +540,7 @@ Public Class JNB0画1
 
         ''//J0014
         J0014.Text = StrConv(J0014.Text, VbStrConv.Narrow, 0)                               ''//半角変換
-        If Not IsNumeric(J0014.Text) Then
+        If Not Decimal.TryParse(J0014.Text, Nothing) Then
             J0014.Text = CStr(0)
             If Not errFlg Then
                 errFlg = True
@@ -552,7 +552,7 @@ Public Class JNB0画1
 
         ''//J0015
         J0015.Text = StrConv(J0015.Text, VbStrConv.Narrow, 0)                               ''//半角変換
-        If Not IsNumeric(J0015.Text) Then
+        If Not Decimal.TryParse(J0015.Text, Nothing) Then
             J0015.Text = CStr(0)
             If Not errFlg Then
                 errFlg = True
@@ -564,7 +564,7 @@ Public Class JNB0画1
 
         ''//J0021
         J0021.Text = StrConv(J0021.Text, VbStrConv.Narrow, 0)                               ''//半角変換
-        If Not IsNumeric(J0021.Text) Then
+        If Not Decimal.TryParse(J0021.Text, Nothing) Then
             J0021.Text = CStr(0)
             If Not errFlg Then
                 errFlg = True
@@ -576,7 +576,7 @@ Public Class JNB0画1
 
         ''//J0022
         J0022.Text = StrConv(J0022.Text, VbStrConv.Narrow, 0)                               ''//半角変換
-        If Not IsNumeric(J0022.Text) Then
+        If Not Decimal.TryParse(J0022.Text, Nothing) Then
             J0022.Text = CStr(0)
             If Not errFlg Then
                 errFlg = True
@@ -588,7 +588,7 @@ Public Class JNB0画1
 
         ''//J0023
         J0023.Text = StrConv(J0023.Text, VbStrConv.Narrow, 0)                               ''//半角変換
-        If Not IsNumeric(J0023.Text) Then
+        If Not Decimal.TryParse(J0023.Text, Nothing) Then
             J0023.Text = CStr(0)
             If Not errFlg Then
                 errFlg = True
@@ -600,7 +600,7 @@ Public Class JNB0画1
 
         ''//J0024
         J0024.Text = StrConv(J0024.Text, VbStrConv.Narrow, 0)                               ''//半角変換
-        If Not IsNumeric(J0024.Text) Then
+        If Not Decimal.TryParse(J0024.Text, Nothing) Then
             J0024.Text = CStr(0)
             If Not errFlg Then
                 errFlg = True
@@ -612,7 +612,7 @@ Public Class JNB0画1
 
         ''//J0025
         J0025.Text = StrConv(J0025.Text, VbStrConv.Narrow, 0)                               ''//半角変換
-        If Not IsNumeric(J0025.Text) Then
+        If Not Decimal.TryParse(J0025.Text, Nothing) Then
             J0025.Text = CStr(0)
             If Not errFlg Then
                 errFlg = True
@@ -624,7 +624,7 @@ Public Class JNB0画1
 
         ''//J0031
         J0031.Text = StrConv(J0031.Text, VbStrConv.Narrow, 0)                               ''//半角変換
-        If Not IsNumeric(J0031.Text) Then
+        If Not Decimal.TryParse(J0031.Text, Nothing) Then
             J0031.Text = CStr(0)
             If Not errFlg Then
                 errFlg = True
@@ -636,7 +636,7 @@ Public Class JNB0画1
 
         ''//J0032
         J0032.Text = StrConv(J0032.Text, VbStrConv.Narrow, 0)                               ''//半角変換
-        If Not IsNumeric(J0032.Text) Then
+        If Not Decimal.TryParse(J0032.Text, Nothing) Then
             J0032.Text = CStr(0)
             If Not errFlg Then
                 errFlg = True
@@ -648,7 +648,7 @@ Public Class JNB0画1
 
         ''//J0033
         J0033.Text = StrConv(J0033.Text, VbStrConv.Narrow, 0)                               ''//半角変換
-        If Not IsNumeric(J0033.Text) Then
+        If Not Decimal.TryParse(J0033.Text, Nothing) Then
             J0033.Text = CStr(0)
             If Not errFlg Then
                 errFlg = True
@@ -660,7 +660,7 @@ Public Class JNB0画1
 
         ''//J0034
         J0034.Text = StrConv(J0034.Text, VbStrConv.Narrow, 0)                               ''//半角変換
-        If Not IsNumeric(J0034.Text) Then
+        If Not Decimal.TryParse(J0034.Text, Nothing) Then
             J0034.Text = CStr(0)
             If Not errFlg Then
                 errFlg = True
@@ -672,7 +672,7 @@ Public Class JNB0画1
 
         ''//J0035
         J0035.Text = StrConv(J0035.Text, VbStrConv.Narrow, 0)                               ''//半角変換
-        If Not IsNumeric(J0035.Text) Then
+        If Not Decimal.TryParse(J0035.Text, Nothing) Then
             J0035.Text = CStr(0)
             If Not errFlg Then
                 errFlg = True
@@ -684,7 +684,7 @@ Public Class JNB0画1
 
         ''//J0091
         J0091.Text = StrConv(J0091.Text, VbStrConv.Narrow, 0)                               ''//半角変換
-        If Not IsNumeric(J0091.Text) Then
+        If Not Decimal.TryParse(J0091.Text, Nothing) Then
             J0091.Text = CStr(0)
             If Not errFlg Then
                 errFlg = True
@@ -696,7 +696,7 @@ Public Class JNB0画1
 
         ''//J0092
         J0092.Text = StrConv(J0092.Text, VbStrConv.Narrow, 0)                               ''//半角変換
-        If Not IsNumeric(J0092.Text) Then
+        If Not Decimal.TryParse(J0092.Text, Nothing) Then
             J0092.Text = CStr(0)
             If Not errFlg Then
                 errFlg = True
@@ -708,7 +708,7 @@ Public Class JNB0画1
 
         ''//J0093
         J0093.Text = StrConv(J0093.Text, VbStrConv.Narrow, 0)                               ''//半角変換
-        If Not IsNumeric(J0093.Text) Then
+        If Not Decimal.TryParse(J0093.Text, Nothing) Then
             J0093.Text = CStr(0)
             If Not errFlg Then
                 errFlg = True
@@ -720,7 +720,7 @@ Public Class JNB0画1
 
         ''//J0094
         J0094.Text = StrConv(J0094.Text, VbStrConv.Narrow, 0)                               ''//半角変換
-        If Not IsNumeric(J0094.Text) Then
+        If Not Decimal.TryParse(J0094.Text, Nothing) Then
             J0094.Text = CStr(0)
             If Not errFlg Then
                 errFlg = True
@@ -732,7 +732,7 @@ Public Class JNB0画1
 
         ''//J0095
         J0095.Text = StrConv(J0095.Text, VbStrConv.Narrow, 0)                               ''//半角変換
-        If Not IsNumeric(J0095.Text) Then
+        If Not Decimal.TryParse(J0095.Text, Nothing) Then
             J0095.Text = CStr(0)
             If Not errFlg Then
                 errFlg = True
@@ -744,7 +744,7 @@ Public Class JNB0画1
 
         ''//J0041
         J0041.Text = StrConv(J0041.Text, VbStrConv.Narrow, 0)                               ''//半角変換
-        If Not IsNumeric(J0041.Text) Then
+        If Not Decimal.TryParse(J0041.Text, Nothing) Then
             J0041.Text = CStr(0)
             If Not errFlg Then
                 errFlg = True
@@ -756,7 +756,7 @@ Public Class JNB0画1
 
         ''//J0042
         J0042.Text = StrConv(J0042.Text, VbStrConv.Narrow, 0)                               ''//半角変換
-        If Not IsNumeric(J0042.Text) Then
+        If Not Decimal.TryParse(J0042.Text, Nothing) Then
             J0042.Text = CStr(0)
             If Not errFlg Then
                 errFlg = True
@@ -768,7 +768,7 @@ Public Class JNB0画1
 
         ''//J0043
         J0043.Text = StrConv(J0043.Text, VbStrConv.Narrow, 0)                               ''//半角変換
-        If Not IsNumeric(J0043.Text) Then
+        If Not Decimal.TryParse(J0043.Text, Nothing) Then
             J0043.Text = CStr(0)
             If Not errFlg Then
                 errFlg = True
@@ -780,7 +780,7 @@ Public Class JNB0画1
 
         ''//J0044
         J0044.Text = StrConv(J0044.Text, VbStrConv.Narrow, 0)                               ''//半角変換
-        If Not IsNumeric(J0044.Text) Then
+        If Not Decimal.TryParse(J0044.Text, Nothing) Then
             J0044.Text = CStr(0)
             If Not errFlg Then
                 errFlg = True
@@ -792,7 +792,7 @@ Public Class JNB0画1
 
         ''//J0045
         J0045.Text = StrConv(J0045.Text, VbStrConv.Narrow, 0)                               ''//半角変換
-        If Not IsNumeric(J0045.Text) Then
+        If Not Decimal.TryParse(J0045.Text, Nothing) Then
             J0045.Text = CStr(0)
             If Not errFlg Then
                 errFlg = True

@@ -585,7 +585,7 @@ Public Class JNB0画2
         J0011.Text = StrConv(J0011.Text, VbStrConv.Narrow, 0)
         ' Empty or non-numeric text is replaced by 0 and counts as an error, so the user sees
         ' which field was reset.
-        If IsNumeric(J0011.Text) = False Then
+        If Decimal.TryParse(J0011.Text, Nothing) = False Then
             J0011.Text = 0
             If rtn = False Then
                 rtn = True
@@ -597,7 +597,7 @@ Public Class JNB0画2
             J0011.Text = String.Format("{0:###,###,###,##0}", CDec(J0011.Text))
         End If
         J0012.Text = StrConv(J0012.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0012.Text) = False Then
+        If Decimal.TryParse(J0012.Text, Nothing) = False Then
             J0012.Text = 0
             If rtn = False Then
                 rtn = True
@@ -607,7 +607,7 @@ Public Class JNB0画2
             J0012.Text = String.Format("{0:###,###,###,##0}", CDec(J0012.Text))
         End If
         J0013.Text = StrConv(J0013.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0013.Text) = False Then
+        If Decimal.TryParse(J0013.Text, Nothing) = False Then
             J0013.Text = 0
             If rtn = False Then
                 rtn = True
@@ -617,7 +617,7 @@ Public Class JNB0画2
             J0013.Text = String.Format("{0:###,###,###,##0}", CDec(J0013.Text))
         End If
         J0014.Text = StrConv(J0014.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0014.Text) = False Then
+        If Decimal.TryParse(J0014.Text, Nothing) = False Then
             J0014.Text = 0
             If rtn = False Then
                 rtn = True
@@ -627,7 +627,7 @@ Public Class JNB0画2
             J0014.Text = String.Format("{0:###,###,###,##0}", CDec(J0014.Text))
         End If
         J0015.Text = StrConv(J0015.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0015.Text) = False Then
+        If Decimal.TryParse(J0015.Text, Nothing) = False Then
             J0015.Text = 0
             If rtn = False Then
                 rtn = True
@@ -638,7 +638,7 @@ Public Class JNB0画2
         End If
         '2
         J0021.Text = StrConv(J0021.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0021.Text) = False Then
+        If Decimal.TryParse(J0021.Text, Nothing) = False Then
             J0021.Text = 0
             If rtn = False Then
                 rtn = True
@@ -648,7 +648,7 @@ Public Class JNB0画2
             J0021.Text = String.Format("{0:###,###,###,##0}", CDec(J0021.Text))
         End If
         J0022.Text = StrConv(J0022.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0022.Text) = False Then
+        If Decimal.TryParse(J0022.Text, Nothing) = False Then
             J0022.Text = 0
             If rtn = False Then
                 rtn = True
@@ -658,7 +658,7 @@ Public Class JNB0画2
             J0022.Text = String.Format("{0:###,###,###,##0}", CDec(J0022.Text))
         End If
         J0023.Text = StrConv(J0023.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0023.Text) = False Then
+        If Decimal.TryParse(J0023.Text, Nothing) = False Then
             J0023.Text = 0
             If rtn = False Then
                 rtn = True
@@ -668,7 +668,7 @@ Public Class JNB0画2
             J0023.Text = String.Format("{0:###,###,###,##0}", CDec(J0023.Text))
         End If
         J0024.Text = StrConv(J0024.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0024.Text) = False Then
+        If Decimal.TryParse(J0024.Text, Nothing) = False Then
             J0024.Text = 0
             If rtn = False Then
                 rtn = True
@@ -678,7 +678,7 @@ Public Class JNB0画2
             J0024.Text = String.Format("{0:###,###,###,##0}", CDec(J0024.Text))
         End If
         J0025.Text = StrConv(J0025.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0025.Text) = False Then
+        If Decimal.TryParse(J0025.Text, Nothing) = False Then
             J0025.Text = 0
             If rtn = False Then
                 rtn = True
@@ -689,7 +689,7 @@ Public Class JNB0画2
         End If
         '3
         J0031.Text = StrConv(J0031.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0031.Text) = False Then
+        If Decimal.TryParse(J0031.Text, Nothing) = False Then
             J0031.Text = 0
             If rtn = False Then
                 rtn = True
@@ -699,7 +699,7 @@ Public Class JNB0画2
             J0031.Text = String.Format("{0:###,###,###,##0}", CDec(J0031.Text))
         End If
         J0032.Text = StrConv(J0032.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0032.Text) = False Then
+        If Decimal.TryParse(J0032.Text, Nothing) = False Then
             J0032.Text = 0
             If rtn = False Then
                 rtn = True
@@ -709,7 +709,7 @@ Public Class JNB0画2
             J0032.Text = String.Format("{0:###,###,###,##0}", CDec(J0032.Text))
         End If
         J0033.Text = StrConv(J0033.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0033.Text) = False Then
+        If Decimal.TryParse(J0033.Text, Nothing) = False Then
             J0033.Text = 0
             If rtn = False Then
                 rtn = True
@@ -719,7 +719,7 @@ Public Class JNB0画2
             J0033.Text = String.Format("{0:###,###,###,##0}", CDec(J0033.Text))
         End If
         J0034.Text = StrConv(J0034.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0034.Text) = False Then
+        If Decimal.TryParse(J0034.Text, Nothing) = False Then
             J0034.Text = 0
             If rtn = False Then
                 rtn = True
@@ -729,7 +729,7 @@ Public Class JNB0画2
             J0034.Text = String.Format("{0:###,###,###,##0}", CDec(J0034.Text))
         End If
         J0035.Text = StrConv(J0035.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0035.Text) = False Then
+        If Decimal.TryParse(J0035.Text, Nothing) = False Then
             J0035.Text = 0
             If rtn = False Then
                 rtn = True
@@ -741,7 +741,7 @@ Public Class JNB0画2
 
         '9.1
         J0091.Text = StrConv(J0091.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0091.Text) = False Then
+        If Decimal.TryParse(J0091.Text, Nothing) = False Then
             J0091.Text = 0
             If rtn = False Then
                 rtn = True
@@ -752,7 +752,7 @@ Public Class JNB0画2
         End If
         '9.2
         J0092.Text = StrConv(J0092.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0092.Text) = False Then
+        If Decimal.TryParse(J0092.Text, Nothing) = False Then
             J0092.Text = 0
             If rtn = False Then
                 rtn = True
@@ -763,7 +763,7 @@ Public Class JNB0画2
         End If
         '9.3
         J0093.Text = StrConv(J0093.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0093.Text) = False Then
+        If Decimal.TryParse(J0093.Text, Nothing) = False Then
             J0093.Text = 0
             If rtn = False Then
                 rtn = True
@@ -774,7 +774,7 @@ Public Class JNB0画2
         End If
         '9.4
         J0094.Text = StrConv(J0094.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0094.Text) = False Then
+        If Decimal.TryParse(J0094.Text, Nothing) = False Then
             J0094.Text = 0
             If rtn = False Then
                 rtn = True
@@ -785,7 +785,7 @@ Public Class JNB0画2
         End If
         '9.5
         J0095.Text = StrConv(J0095.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0095.Text) = False Then
+        If Decimal.TryParse(J0095.Text, Nothing) = False Then
             J0095.Text = 0
             If rtn = False Then
                 rtn = True
@@ -799,7 +799,7 @@ Public Class JNB0画2
 
         '4.1
         J0041.Text = StrConv(J0041.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0041.Text) = False Then
+        If Decimal.TryParse(J0041.Text, Nothing) = False Then
             J0041.Text = 0
             If rtn = False Then
                 rtn = True
@@ -810,7 +810,7 @@ Public Class JNB0画2
         End If
         '4.2
         J0042.Text = StrConv(J0042.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0042.Text) = False Then
+        If Decimal.TryParse(J0042.Text, Nothing) = False Then
             J0042.Text = 0
             If rtn = False Then
                 rtn = True
@@ -821,7 +821,7 @@ Public Class JNB0画2
         End If
         '4.3
         J0043.Text = StrConv(J0043.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0043.Text) = False Then
+        If Decimal.TryParse(J0043.Text, Nothing) = False Then
             J0043.Text = 0
             If rtn = False Then
                 rtn = True
@@ -832,7 +832,7 @@ Public Class JNB0画2
         End If
         '4.4
         J0044.Text = StrConv(J0044.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0044.Text) = False Then
+        If Decimal.TryParse(J0044.Text, Nothing) = False Then
             J0044.Text = 0
             If rtn = False Then
                 rtn = True
@@ -843,7 +843,7 @@ Public Class JNB0画2
         End If
         '4.5
         J0045.Text = StrConv(J0045.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0045.Text) = False Then
+        If Decimal.TryParse(J0045.Text, Nothing) = False Then
             J0045.Text = 0
             If rtn = False Then
                 rtn = True
@@ -855,7 +855,7 @@ Public Class JNB0画2
 
         '5.1
         J0051.Text = StrConv(J0051.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0051.Text) = False Then
+        If Decimal.TryParse(J0051.Text, Nothing) = False Then
             J0051.Text = 0
             If rtn = False Then
                 rtn = True
@@ -866,7 +866,7 @@ Public Class JNB0画2
         End If
         '5.2
         J0052.Text = StrConv(J0052.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0052.Text) = False Then
+        If Decimal.TryParse(J0052.Text, Nothing) = False Then
             J0052.Text = 0
             If rtn = False Then
                 rtn = True
@@ -877,7 +877,7 @@ Public Class JNB0画2
         End If
         '5.3
         J0053.Text = StrConv(J0053.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0053.Text) = False Then
+        If Decimal.TryParse(J0053.Text, Nothing) = False Then
             J0053.Text = 0
             If rtn = False Then
                 rtn = True
@@ -888,7 +888,7 @@ Public Class JNB0画2
         End If
         '5.4
         J0054.Text = StrConv(J0054.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0054.Text) = False Then
+        If Decimal.TryParse(J0054.Text, Nothing) = False Then
             J0054.Text = 0
             If rtn = False Then
                 rtn = True
@@ -899,7 +899,7 @@ Public Class JNB0画2
         End If
         '5.5
         J0055.Text = StrConv(J0055.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0055.Text) = False Then
+        If Decimal.TryParse(J0055.Text, Nothing) = False Then
             J0055.Text = 0
             If rtn = False Then
                 rtn = True
@@ -911,7 +911,7 @@ Public Class JNB0画2
 
         '6.1
         J0061.Text = StrConv(J0061.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0061.Text) = False Then
+        If Decimal.TryParse(J0061.Text, Nothing) = False Then
             J0061.Text = 0
             If rtn = False Then
                 rtn = True
@@ -922,7 +922,7 @@ Public Class JNB0画2
         End If
         '6.2
         J0062.Text = StrConv(J0062.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0062.Text) = False Then
+        If Decimal.TryParse(J0062.Text, Nothing) = False Then
             J0062.Text = 0
             If rtn = False Then
                 rtn = True
@@ -933,7 +933,7 @@ Public Class JNB0画2
         End If
         '6.3
         J0063.Text = StrConv(J0063.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0063.Text) = False Then
+        If Decimal.TryParse(J0063.Text, Nothing) = False Then
             J0063.Text = 0
             If rtn = False Then
                 rtn = True
@@ -944,7 +944,7 @@ Public Class JNB0画2
         End If
         '6.4
         J0064.Text = StrConv(J0064.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0064.Text) = False Then
+        If Decimal.TryParse(J0064.Text, Nothing) = False Then
             J0064.Text = 0
             If rtn = False Then
                 rtn = True
@@ -955,7 +955,7 @@ Public Class JNB0画2
         End If
         '6.5
         J0065.Text = StrConv(J0065.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0065.Text) = False Then
+        If Decimal.TryParse(J0065.Text, Nothing) = False Then
             J0065.Text = 0
             If rtn = False Then
                 rtn = True
@@ -967,7 +967,7 @@ Public Class JNB0画2
 
         '7.1
         J0071.Text = StrConv(J0071.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0071.Text) = False Then
+        If Decimal.TryParse(J0071.Text, Nothing) = False Then
             J0071.Text = 0
             If rtn = False Then
                 rtn = True
@@ -978,7 +978,7 @@ Public Class JNB0画2
         End If
         '7.2
         J0072.Text = StrConv(J0072.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0072.Text) = False Then
+        If Decimal.TryParse(J0072.Text, Nothing) = False Then
             J0072.Text = 0
             If rtn = False Then
                 rtn = True
@@ -989,7 +989,7 @@ Public Class JNB0画2
         End If
         '7.3
         J0073.Text = StrConv(J0073.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0073.Text) = False Then
+        If Decimal.TryParse(J0073.Text, Nothing) = False Then
             J0073.Text = 0
             If rtn = False Then
                 rtn = True
@@ -1000,7 +1000,7 @@ Public Class JNB0画2
         End If
         '7.4
         J0074.Text = StrConv(J0074.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0074.Text) = False Then
+        If Decimal.TryParse(J0074.Text, Nothing) = False Then
             J0074.Text = 0
             If rtn = False Then
                 rtn = True
@@ -1011,7 +1011,7 @@ Public Class JNB0画2
         End If
         '7.5
         J0075.Text = StrConv(J0075.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0075.Text) = False Then
+        If Decimal.TryParse(J0075.Text, Nothing) = False Then
             J0075.Text = 0
             If rtn = False Then
                 rtn = True
@@ -1023,7 +1023,7 @@ Public Class JNB0画2
 
         '10.1
         J0101.Text = StrConv(J0101.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0101.Text) = False Then
+        If Decimal.TryParse(J0101.Text, Nothing) = False Then
             J0101.Text = 0
             If rtn = False Then
                 rtn = True
@@ -1034,7 +1034,7 @@ Public Class JNB0画2
         End If
         '10.2
         J0102.Text = StrConv(J0102.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0102.Text) = False Then
+        If Decimal.TryParse(J0102.Text, Nothing) = False Then
             J0102.Text = 0
             If rtn = False Then
                 rtn = True
@@ -1045,7 +1045,7 @@ Public Class JNB0画2
         End If
         '10.3
         J0103.Text = StrConv(J0103.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0103.Text) = False Then
+        If Decimal.TryParse(J0103.Text, Nothing) = False Then
             J0103.Text = 0
             If rtn = False Then
                 rtn = True
@@ -1056,7 +1056,7 @@ Public Class JNB0画2
         End If
         '10.4
         J0104.Text = StrConv(J0104.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0104.Text) = False Then
+        If Decimal.TryParse(J0104.Text, Nothing) = False Then
             J0104.Text = 0
             If rtn = False Then
                 rtn = True
@@ -1067,7 +1067,7 @@ Public Class JNB0画2
         End If
         '10.5
         J0105.Text = StrConv(J0105.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0105.Text) = False Then
+        If Decimal.TryParse(J0105.Text, Nothing) = False Then
             J0105.Text = 0
             If rtn = False Then
                 rtn = True
@@ -1080,7 +1080,7 @@ Public Class JNB0画2
 
         '8.1
         J0081.Text = StrConv(J0081.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0081.Text) = False Then
+        If Decimal.TryParse(J0081.Text, Nothing) = False Then
             J0081.Text = 0
             If rtn = False Then
                 rtn = True
@@ -1091,7 +1091,7 @@ Public Class JNB0画2
         End If
         '8.2
         J0082.Text = StrConv(J0082.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0082.Text) = False Then
+        If Decimal.TryParse(J0082.Text, Nothing) = False Then
             J0082.Text = 0
             If rtn = False Then
                 rtn = True
@@ -1102,7 +1102,7 @@ Public Class JNB0画2
         End If
         '8.3
         J0083.Text = StrConv(J0083.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0083.Text) = False Then
+        If Decimal.TryParse(J0083.Text, Nothing) = False Then
             J0083.Text = 0
             If rtn = False Then
                 rtn = True
@@ -1113,7 +1113,7 @@ Public Class JNB0画2
         End If
         '8.4
         J0084.Text = StrConv(J0084.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0084.Text) = False Then
+        If Decimal.TryParse(J0084.Text, Nothing) = False Then
             J0084.Text = 0
             If rtn = False Then
                 rtn = True
@@ -1124,7 +1124,7 @@ Public Class JNB0画2
         End If
         '8.5
         J0085.Text = StrConv(J0085.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0085.Text) = False Then
+        If Decimal.TryParse(J0085.Text, Nothing) = False Then
             J0085.Text = 0
             If rtn = False Then
                 rtn = True

@@ -631,7 +631,7 @@ Public Class JNG0画
         J0011.Text = StrConv(J0011.Text, vbNarrow, 0)
         ' A blank or non-numeric entry counts as an error and is replaced with "0". Only the first
         ' bad box is remembered for focus, and all boxes are still normalised.
-        If Not IsNumeric(J0011.Text) Then
+        If Not Decimal.TryParse(J0011.Text, Nothing) Then
             J0011.Text = CStr(0)
             If er = False Then
                 er = True
@@ -643,7 +643,7 @@ Public Class JNG0画
             J0011.Text = String.Format("{0:###,###,###,##0}", CDec(J0011.Text))
         End If
         J0012.Text = StrConv(J0012.Text, vbNarrow, 0)
-        If Not IsNumeric(J0012.Text) Then
+        If Not Decimal.TryParse(J0012.Text, Nothing) Then
             J0012.Text = CStr(0)
             If er = False Then
                 er = True
@@ -653,7 +653,7 @@ Public Class JNG0画
             J0012.Text = String.Format("{0:###,###,###,##0}", CDec(J0012.Text))
         End If
         J0013.Text = StrConv(J0013.Text, vbNarrow, 0)
-        If Not IsNumeric(J0013.Text) Then
+        If Not Decimal.TryParse(J0013.Text, Nothing) Then
             J0013.Text = CStr(0)
             If er = False Then
                 er = True
@@ -663,7 +663,7 @@ Public Class JNG0画
             J0013.Text = String.Format("{0:###,###,###,##0}", CDec(J0013.Text))
         End If
         J0014.Text = StrConv(J0014.Text, vbNarrow, 0)
-        If Not IsNumeric(J0014.Text) Then
+        If Not Decimal.TryParse(J0014.Text, Nothing) Then
             J0014.Text = CStr(0)
             If er = False Then
                 er = True
@@ -673,7 +673,7 @@ Public Class JNG0画
             J0014.Text = String.Format("{0:###,###,###,##0}", CDec(J0014.Text))
         End If
         J0021.Text = StrConv(J0021.Text, vbNarrow, 0)
-        If Not IsNumeric(J0021.Text) Then
+        If Not Decimal.TryParse(J0021.Text, Nothing) Then
             J0021.Text = CStr(0)
             If er = False Then
                 er = True
@@ -683,7 +683,7 @@ Public Class JNG0画
             J0021.Text = String.Format("{0:###,###,###,##0}", CDec(J0021.Text))
         End If
         J0022.Text = StrConv(J0022.Text, vbNarrow, 0)
-        If Not IsNumeric(J0022.Text) Then
+        If Not Decimal.TryParse(J0022.Text, Nothing) Then
             J0022.Text = CStr(0)
             If er = False Then
                 er = True
@@ -693,7 +693,7 @@ Public Class JNG0画
             J0022.Text = String.Format("{0:###,###,###,##0}", CDec(J0022.Text))
         End If
         J0023.Text = StrConv(J0023.Text, vbNarrow, 0)
-        If Not IsNumeric(J0023.Text) Then
+        If Not Decimal.TryParse(J0023.Text, Nothing) Then
             J0023.Text = CStr(0)
             If er = False Then
                 er = True
@@ -703,7 +703,7 @@ Public Class JNG0画
             J0023.Text = String.Format("{0:###,###,###,##0}", CDec(J0023.Text))
         End If
         J0024.Text = StrConv(J0024.Text, vbNarrow, 0)
-        If Not IsNumeric(J0024.Text) Then
+        If Not Decimal.TryParse(J0024.Text, Nothing) Then
             J0024.Text = CStr(0)
             If er = False Then
                 er = True
@@ -713,7 +713,7 @@ Public Class JNG0画
             J0024.Text = String.Format("{0:###,###,###,##0}", CDec(J0024.Text))
         End If
         J0031.Text = StrConv(J0031.Text, vbNarrow, 0)
-        If Not IsNumeric(J0031.Text) Then
+        If Not Decimal.TryParse(J0031.Text, Nothing) Then
             J0031.Text = CStr(0)
             If er = False Then
                 er = True
@@ -723,7 +723,7 @@ Public Class JNG0画
             J0031.Text = String.Format("{0:###,###,###,##0}", CDec(J0031.Text))
         End If
         J0032.Text = StrConv(J0032.Text, vbNarrow, 0)
-        If Not IsNumeric(J0032.Text) Then
+        If Not Decimal.TryParse(J0032.Text, Nothing) Then
             J0032.Text = CStr(0)
             If er = False Then
                 er = True
@@ -733,7 +733,7 @@ Public Class JNG0画
             J0032.Text = String.Format("{0:###,###,###,##0}", CDec(J0032.Text))
         End If
         J0033.Text = StrConv(J0033.Text, vbNarrow, 0)
-        If Not IsNumeric(J0033.Text) Then
+        If Not Decimal.TryParse(J0033.Text, Nothing) Then
             J0033.Text = CStr(0)
             If er = False Then
                 er = True
@@ -743,7 +743,7 @@ Public Class JNG0画
             J0033.Text = String.Format("{0:###,###,###,##0}", CDec(J0033.Text))
         End If
         J0034.Text = StrConv(J0034.Text, vbNarrow, 0)
-        If Not IsNumeric(J0034.Text) Then
+        If Not Decimal.TryParse(J0034.Text, Nothing) Then
             J0034.Text = CStr(0)
             If er = False Then
                 er = True
@@ -753,7 +753,7 @@ Public Class JNG0画
             J0034.Text = String.Format("{0:###,###,###,##0}", CDec(J0034.Text))
         End If
         J0041.Text = StrConv(J0041.Text, vbNarrow, 0)
-        If Not IsNumeric(J0041.Text) Then
+        If Not Decimal.TryParse(J0041.Text, Nothing) Then
             J0041.Text = CStr(0)
             If er = False Then
                 er = True
@@ -763,7 +763,7 @@ Public Class JNG0画
             J0041.Text = String.Format("{0:###,###,###,##0}", CDec(J0041.Text))
         End If
         J0042.Text = StrConv(J0042.Text, vbNarrow, 0)
-        If Not IsNumeric(J0042.Text) Then
+        If Not Decimal.TryParse(J0042.Text, Nothing) Then
             J0042.Text = CStr(0)
             If er = False Then
                 er = True
@@ -773,7 +773,7 @@ Public Class JNG0画
             J0042.Text = String.Format("{0:###,###,###,##0}", CDec(J0042.Text))
         End If
         J0043.Text = StrConv(J0043.Text, vbNarrow, 0)
-        If Not IsNumeric(J0043.Text) Then
+        If Not Decimal.TryParse(J0043.Text, Nothing) Then
             J0043.Text = CStr(0)
             If er = False Then
                 er = True
@@ -783,7 +783,7 @@ Public Class JNG0画
             J0043.Text = String.Format("{0:###,###,###,##0}", CDec(J0043.Text))
         End If
         J0044.Text = StrConv(J0044.Text, vbNarrow, 0)
-        If Not IsNumeric(J0044.Text) Then
+        If Not Decimal.TryParse(J0044.Text, Nothing) Then
             J0044.Text = CStr(0)
             If er = False Then
                 er = True
@@ -793,7 +793,7 @@ Public Class JNG0画
             J0044.Text = String.Format("{0:###,###,###,##0}", CDec(J0044.Text))
         End If
         J0051.Text = StrConv(J0051.Text, vbNarrow, 0)
-        If Not IsNumeric(J0051.Text) Then
+        If Not Decimal.TryParse(J0051.Text, Nothing) Then
             J0051.Text = CStr(0)
             If er = False Then
                 er = True
@@ -803,7 +803,7 @@ Public Class JNG0画
             J0051.Text = String.Format("{0:###,###,###,##0}", CDec(J0051.Text))
         End If
         J0052.Text = StrConv(J0052.Text, vbNarrow, 0)
-        If Not IsNumeric(J0052.Text) Then
+        If Not Decimal.TryParse(J0052.Text, Nothing) Then
             J0052.Text = CStr(0)
             If er = False Then
                 er = True
@@ -813,7 +813,7 @@ Public Class JNG0画
             J0052.Text = String.Format("{0:###,###,###,##0}", CDec(J0052.Text))
         End If
         J0053.Text = StrConv(J0053.Text, vbNarrow, 0)
-        If Not IsNumeric(J0053.Text) Then
+        If Not Decimal.TryParse(J0053.Text, Nothing) Then
             J0053.Text = CStr(0)
             If er = False Then
                 er = True
@@ -823,7 +823,7 @@ Public Class JNG0画
             J0053.Text = String.Format("{0:###,###,###,##0}", CDec(J0053.Text))
         End If
         J0054.Text = StrConv(J0054.Text, vbNarrow, 0)
-        If Not IsNumeric(J0054.Text) Then
+        If Not Decimal.TryParse(J0054.Text, Nothing) Then
             J0054.Text = CStr(0)
             If er = False Then
                 er = True
@@ -833,7 +833,7 @@ Public Class JNG0画
             J0054.Text = String.Format("{0:###,###,###,##0}", CDec(J0054.Text))
         End If
         J0061.Text = StrConv(J0061.Text, vbNarrow, 0)
-        If Not IsNumeric(J0061.Text) Then
+        If Not Decimal.TryParse(J0061.Text, Nothing) Then
             J0061.Text = CStr(0)
             If er = False Then
                 er = True
@@ -843,7 +843,7 @@ Public Class JNG0画
             J0061.Text = String.Format("{0:###,###,###,##0}", CDec(J0061.Text))
         End If
         J0062.Text = StrConv(J0062.Text, vbNarrow, 0)
-        If Not IsNumeric(J0062.Text) Then
+        If Not Decimal.TryParse(J0062.Text, Nothing) Then
             J0062.Text = CStr(0)
             If er = False Then
                 er = True
@@ -853,7 +853,7 @@ Public Class JNG0画
             J0062.Text = String.Format("{0:###,###,###,##0}", CDec(J0062.Text))
         End If
         J0063.Text = StrConv(J0063.Text, vbNarrow, 0)
-        If Not IsNumeric(J0063.Text) Then
+        If Not Decimal.TryParse(J0063.Text, Nothing) Then
             J0063.Text = CStr(0)
             If er = False Then
                 er = True
@@ -863,7 +863,7 @@ Public Class JNG0画
             J0063.Text = String.Format("{0:###,###,###,##0}", CDec(J0063.Text))
         End If
         J0064.Text = StrConv(J0064.Text, vbNarrow, 0)
-        If Not IsNumeric(J0064.Text) Then
+        If Not Decimal.TryParse(J0064.Text, Nothing) Then
             J0064.Text = CStr(0)
             If er = False Then
                 er = True
@@ -873,7 +873,7 @@ Public Class JNG0画
             J0064.Text = String.Format("{0:###,###,###,##0}", CDec(J0064.Text))
         End If
         J0071.Text = StrConv(J0071.Text, vbNarrow, 0)
-        If Not IsNumeric(J0071.Text) Then
+        If Not Decimal.TryParse(J0071.Text, Nothing) Then
             J0071.Text = CStr(0)
             If er = False Then
                 er = True
@@ -883,7 +883,7 @@ Public Class JNG0画
             J0071.Text = String.Format("{0:###,###,###,##0}", CDec(J0071.Text))
         End If
         J0072.Text = StrConv(J0072.Text, vbNarrow, 0)
-        If Not IsNumeric(J0072.Text) Then
+        If Not Decimal.TryParse(J0072.Text, Nothing) Then
             J0072.Text = CStr(0)
             If er = False Then
                 er = True
@@ -893,7 +893,7 @@ Public Class JNG0画
             J0072.Text = String.Format("{0:###,###,###,##0}", CDec(J0072.Text))
         End If
         J0075.Text = StrConv(J0075.Text, vbNarrow, 0)
-        If Not IsNumeric(J0075.Text) Then
+        If Not Decimal.TryParse(J0075.Text, Nothing) Then
             J0075.Text = CStr(0)
             If er = False Then
                 er = True
@@ -903,7 +903,7 @@ Public Class JNG0画
             J0075.Text = String.Format("{0:###,###,###,##0}", CDec(J0075.Text))
         End If
         J0131.Text = StrConv(J0131.Text, vbNarrow, 0)
-        If Not IsNumeric(J0131.Text) Then
+        If Not Decimal.TryParse(J0131.Text, Nothing) Then
             J0131.Text = CStr(0)
             If er = False Then
                 er = True
@@ -913,7 +913,7 @@ Public Class JNG0画
             J0131.Text = String.Format("{0:###,###,###,##0}", CDec(J0131.Text))
         End If
         J0132.Text = StrConv(J0132.Text, vbNarrow, 0)
-        If Not IsNumeric(J0132.Text) Then
+        If Not Decimal.TryParse(J0132.Text, Nothing) Then
             J0132.Text = CStr(0)
             If er = False Then
                 er = True
@@ -923,7 +923,7 @@ Public Class JNG0画
             J0132.Text = String.Format("{0:###,###,###,##0}", CDec(J0132.Text))
         End If
         J0135.Text = StrConv(J0135.Text, vbNarrow, 0)
-        If Not IsNumeric(J0135.Text) Then
+        If Not Decimal.TryParse(J0135.Text, Nothing) Then
             J0135.Text = CStr(0)
             If er = False Then
                 er = True
@@ -933,7 +933,7 @@ Public Class JNG0画
             J0135.Text = String.Format("{0:###,###,###,##0}", CDec(J0135.Text))
         End If
         J0082.Text = StrConv(J0082.Text, vbNarrow, 0)
-        If Not IsNumeric(J0082.Text) Then
+        If Not Decimal.TryParse(J0082.Text, Nothing) Then
             J0082.Text = CStr(0)
             If er = False Then
                 er = True
@@ -943,7 +943,7 @@ Public Class JNG0画
             J0082.Text = String.Format("{0:###,###,###,##0}", CDec(J0082.Text))
         End If
         J0085.Text = StrConv(J0085.Text, vbNarrow, 0)
-        If Not IsNumeric(J0085.Text) Then
+        If Not Decimal.TryParse(J0085.Text, Nothing) Then
             J0085.Text = CStr(0)
             If er = False Then
                 er = True
@@ -953,7 +953,7 @@ Public Class JNG0画
             J0085.Text = String.Format("{0:###,###,###,##0}", CDec(J0085.Text))
         End If
         J0091.Text = StrConv(J0091.Text, vbNarrow, 0)
-        If Not IsNumeric(J0091.Text) Then
+        If Not Decimal.TryParse(J0091.Text, Nothing) Then
             J0091.Text = CStr(0)
             If er = False Then
                 er = True
@@ -963,7 +963,7 @@ Public Class JNG0画
             J0091.Text = String.Format("{0:###,###,###,##0}", CDec(J0091.Text))
         End If
         J0092.Text = StrConv(J0092.Text, vbNarrow, 0)
-        If Not IsNumeric(J0092.Text) Then
+        If Not Decimal.TryParse(J0092.Text, Nothing) Then
             J0092.Text = CStr(0)
             If er = False Then
                 er = True
@@ -973,7 +973,7 @@ Public Class JNG0画
             J0092.Text = String.Format("{0:###,###,###,##0}", CDec(J0092.Text))
         End If
         J0095.Text = StrConv(J0095.Text, vbNarrow, 0)
-        If Not IsNumeric(J0095.Text) Then
+        If Not Decimal.TryParse(J0095.Text, Nothing) Then
             J0095.Text = CStr(0)
             If er = False Then
                 er = True
@@ -983,7 +983,7 @@ Public Class JNG0画
             J0095.Text = String.Format("{0:###,###,###,##0}", CDec(J0095.Text))
         End If
         J0121.Text = StrConv(J0121.Text, vbNarrow, 0)
-        If Not IsNumeric(J0121.Text) Then
+        If Not Decimal.TryParse(J0121.Text, Nothing) Then
             J0121.Text = CStr(0)
             If er = False Then
                 er = True
@@ -993,7 +993,7 @@ Public Class JNG0画
             J0121.Text = String.Format("{0:###,###,###,##0}", CDec(J0121.Text))
         End If
         J0122.Text = StrConv(J0122.Text, vbNarrow, 0)
-        If Not IsNumeric(J0122.Text) Then
+        If Not Decimal.TryParse(J0122.Text, Nothing) Then
             J0122.Text = CStr(0)
             If er = False Then
                 er = True
@@ -1003,7 +1003,7 @@ Public Class JNG0画
             J0122.Text = String.Format("{0:###,###,###,##0}", CDec(J0122.Text))
         End If
         J0125.Text = StrConv(J0125.Text, vbNarrow, 0)
-        If Not IsNumeric(J0125.Text) Then
+        If Not Decimal.TryParse(J0125.Text, Nothing) Then
             J0125.Text = CStr(0)
             If er = False Then
                 er = True
@@ -1013,7 +1013,7 @@ Public Class JNG0画
             J0125.Text = String.Format("{0:###,###,###,##0}", CDec(J0125.Text))
         End If
         J0101.Text = StrConv(J0101.Text, vbNarrow, 0)
-        If Not IsNumeric(J0101.Text) Then
+        If Not Decimal.TryParse(J0101.Text, Nothing) Then
             J0101.Text = CStr(0)
             If er = False Then
                 er = True
@@ -1023,7 +1023,7 @@ Public Class JNG0画
             J0101.Text = String.Format("{0:###,###,###,##0}", CDec(J0101.Text))
         End If
         J0102.Text = StrConv(J0102.Text, vbNarrow, 0)
-        If Not IsNumeric(J0102.Text) Then
+        If Not Decimal.TryParse(J0102.Text, Nothing) Then
             J0102.Text = CStr(0)
             If er = False Then
                 er = True
@@ -1033,7 +1033,7 @@ Public Class JNG0画
             J0102.Text = String.Format("{0:###,###,###,##0}", CDec(J0102.Text))
         End If
         J0105.Text = StrConv(J0105.Text, vbNarrow, 0)
-        If Not IsNumeric(J0105.Text) Then
+        If Not Decimal.TryParse(J0105.Text, Nothing) Then
             J0105.Text = CStr(0)
             If er = False Then
                 er = True

@@ -25,8 +25,8 @@ Partial Public Class J07036F画
         ' group separator is allowed. It is parsed again and rewritten unchanged, so running the
         ' check twice does not alter good values. No sign or range limit is applied: "-1234"
         ' passes and is shown as "-1,234".
-        If IsNumeric(J001101.Text) = False Then        '数値でなければエラー
-            ' An empty or whitespace-only entry also fails IsNumeric. A blank cell is therefore
+        If Decimal.TryParse(J001101.Text, Nothing) = False Then        '数値でなければエラー
+            ' An empty or whitespace-only entry also fails Decimal.TryParse. A blank cell is therefore
             ' reported as an error and comes back as "0" instead of staying blank. The integer 0
             ' becomes the string "0", the same text the format below gives for zero.
             J001101.Text = 0
@@ -52,7 +52,7 @@ Partial Public Class J07036F画
         ' J001501, then J001601. The same pattern holds for the other numbers. This order decides
         ' which field is focused when several are wrong in the same group.
         J001201.Text = StrConv(J001201.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001201.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001201.Text, Nothing) = False Then        '数値でなければエラー
             J001201.Text = 0
             If v_error = False Then
                 v_error = True
@@ -62,7 +62,7 @@ Partial Public Class J07036F画
             J001201.Text = String.Format("{0:###,###,###,##0}", CDec(J001201.Text))
         End If
         J001401.Text = StrConv(J001401.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001401.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001401.Text, Nothing) = False Then        '数値でなければエラー
             J001401.Text = 0
             If v_error = False Then
                 v_error = True
@@ -72,7 +72,7 @@ Partial Public Class J07036F画
             J001401.Text = String.Format("{0:###,###,###,##0}", CDec(J001401.Text))
         End If
         J001501.Text = StrConv(J001501.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001501.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001501.Text, Nothing) = False Then        '数値でなければエラー
             J001501.Text = 0
             If v_error = False Then
                 v_error = True
@@ -82,7 +82,7 @@ Partial Public Class J07036F画
             J001501.Text = String.Format("{0:###,###,###,##0}", CDec(J001501.Text))
         End If
         J001601.Text = StrConv(J001601.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001601.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001601.Text, Nothing) = False Then        '数値でなければエラー
             J001601.Text = 0
             If v_error = False Then
                 v_error = True
@@ -93,7 +93,7 @@ Partial Public Class J07036F画
         End If
 
         J001102.Text = StrConv(J001102.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001102.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001102.Text, Nothing) = False Then        '数値でなければエラー
             J001102.Text = 0
             If v_error = False Then
                 v_error = True
@@ -103,7 +103,7 @@ Partial Public Class J07036F画
             J001102.Text = String.Format("{0:###,###,###,##0}", CDec(J001102.Text))
         End If
         J001202.Text = StrConv(J001202.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001202.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001202.Text, Nothing) = False Then        '数値でなければエラー
             J001202.Text = 0
             If v_error = False Then
                 v_error = True
@@ -113,7 +113,7 @@ Partial Public Class J07036F画
             J001202.Text = String.Format("{0:###,###,###,##0}", CDec(J001202.Text))
         End If
         J001402.Text = StrConv(J001402.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001402.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001402.Text, Nothing) = False Then        '数値でなければエラー
             J001402.Text = 0
             If v_error = False Then
                 v_error = True
@@ -123,7 +123,7 @@ Partial Public Class J07036F画
             J001402.Text = String.Format("{0:###,###,###,##0}", CDec(J001402.Text))
         End If
         J001502.Text = StrConv(J001502.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001502.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001502.Text, Nothing) = False Then        '数値でなければエラー
             J001502.Text = 0
             If v_error = False Then
                 v_error = True
@@ -133,7 +133,7 @@ Partial Public Class J07036F画
             J001502.Text = String.Format("{0:###,###,###,##0}", CDec(J001502.Text))
         End If
         J001602.Text = StrConv(J001602.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001602.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001602.Text, Nothing) = False Then        '数値でなければエラー
             J001602.Text = 0
             If v_error = False Then
                 v_error = True
@@ -144,7 +144,7 @@ Partial Public Class J07036F画
         End If
 
         J001103.Text = StrConv(J001103.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001103.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001103.Text, Nothing) = False Then        '数値でなければエラー
             J001103.Text = 0
             If v_error = False Then
                 v_error = True
@@ -154,7 +154,7 @@ Partial Public Class J07036F画
             J001103.Text = String.Format("{0:###,###,###,##0}", CDec(J001103.Text))
         End If
         J001203.Text = StrConv(J001203.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001203.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001203.Text, Nothing) = False Then        '数値でなければエラー
             J001203.Text = 0
             If v_error = False Then
                 v_error = True
@@ -164,7 +164,7 @@ Partial Public Class J07036F画
             J001203.Text = String.Format("{0:###,###,###,##0}", CDec(J001203.Text))
         End If
         J001403.Text = StrConv(J001403.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001403.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001403.Text, Nothing) = False Then        '数値でなければエラー
             J001403.Text = 0
             If v_error = False Then
                 v_error = True
@@ -174,7 +174,7 @@ Partial Public Class J07036F画
             J001403.Text = String.Format("{0:###,###,###,##0}", CDec(J001403.Text))
         End If
         J001503.Text = StrConv(J001503.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001503.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001503.Text, Nothing) = False Then        '数値でなければエラー
             J001503.Text = 0
             If v_error = False Then
                 v_error = True
@@ -184,7 +184,7 @@ Partial Public Class J07036F画
             J001503.Text = String.Format("{0:###,###,###,##0}", CDec(J001503.Text))
         End If
         J001603.Text = StrConv(J001603.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001603.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001603.Text, Nothing) = False Then        '数値でなければエラー
             J001603.Text = 0
             If v_error = False Then
                 v_error = True
@@ -195,7 +195,7 @@ Partial Public Class J07036F画
         End If
 
         J001104.Text = StrConv(J001104.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001104.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001104.Text, Nothing) = False Then        '数値でなければエラー
             J001104.Text = 0
             If v_error = False Then
                 v_error = True
@@ -205,7 +205,7 @@ Partial Public Class J07036F画
             J001104.Text = String.Format("{0:###,###,###,##0}", CDec(J001104.Text))
         End If
         J001204.Text = StrConv(J001204.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001204.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001204.Text, Nothing) = False Then        '数値でなければエラー
             J001204.Text = 0
             If v_error = False Then
                 v_error = True
@@ -215,7 +215,7 @@ Partial Public Class J07036F画
             J001204.Text = String.Format("{0:###,###,###,##0}", CDec(J001204.Text))
         End If
         J001404.Text = StrConv(J001404.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001404.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001404.Text, Nothing) = False Then        '数値でなければエラー
             J001404.Text = 0
             If v_error = False Then
                 v_error = True
@@ -225,7 +225,7 @@ Partial Public Class J07036F画
             J001404.Text = String.Format("{0:###,###,###,##0}", CDec(J001404.Text))
         End If
         J001504.Text = StrConv(J001504.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001504.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001504.Text, Nothing) = False Then        '数値でなければエラー
             J001504.Text = 0
             If v_error = False Then
                 v_error = True
@@ -235,7 +235,7 @@ Partial Public Class J07036F画
             J001504.Text = String.Format("{0:###,###,###,##0}", CDec(J001504.Text))
         End If
         J001604.Text = StrConv(J001604.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001604.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001604.Text, Nothing) = False Then        '数値でなければエラー
             J001604.Text = 0
             If v_error = False Then
                 v_error = True
@@ -246,7 +246,7 @@ Partial Public Class J07036F画
         End If
 
         J001105.Text = StrConv(J001105.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001105.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001105.Text, Nothing) = False Then        '数値でなければエラー
             J001105.Text = 0
             If v_error = False Then
                 v_error = True
@@ -256,7 +256,7 @@ Partial Public Class J07036F画
             J001105.Text = String.Format("{0:###,###,###,##0}", CDec(J001105.Text))
         End If
         J001205.Text = StrConv(J001205.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001205.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001205.Text, Nothing) = False Then        '数値でなければエラー
             J001205.Text = 0
             If v_error = False Then
                 v_error = True
@@ -266,7 +266,7 @@ Partial Public Class J07036F画
             J001205.Text = String.Format("{0:###,###,###,##0}", CDec(J001205.Text))
         End If
         J001405.Text = StrConv(J001405.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001405.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001405.Text, Nothing) = False Then        '数値でなければエラー
             J001405.Text = 0
             If v_error = False Then
                 v_error = True
@@ -276,7 +276,7 @@ Partial Public Class J07036F画
             J001405.Text = String.Format("{0:###,###,###,##0}", CDec(J001405.Text))
         End If
         J001505.Text = StrConv(J001505.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001505.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001505.Text, Nothing) = False Then        '数値でなければエラー
             J001505.Text = 0
             If v_error = False Then
                 v_error = True
@@ -286,7 +286,7 @@ Partial Public Class J07036F画
             J001505.Text = String.Format("{0:###,###,###,##0}", CDec(J001505.Text))
         End If
         J001605.Text = StrConv(J001605.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001605.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001605.Text, Nothing) = False Then        '数値でなければエラー
             J001605.Text = 0
             If v_error = False Then
                 v_error = True
@@ -297,7 +297,7 @@ Partial Public Class J07036F画
         End If
 
         J001106.Text = StrConv(J001106.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001106.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001106.Text, Nothing) = False Then        '数値でなければエラー
             J001106.Text = 0
             If v_error = False Then
                 v_error = True
@@ -307,7 +307,7 @@ Partial Public Class J07036F画
             J001106.Text = String.Format("{0:###,###,###,##0}", CDec(J001106.Text))
         End If
         J001206.Text = StrConv(J001206.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001206.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001206.Text, Nothing) = False Then        '数値でなければエラー
             J001206.Text = 0
             If v_error = False Then
                 v_error = True
@@ -317,7 +317,7 @@ Partial Public Class J07036F画
             J001206.Text = String.Format("{0:###,###,###,##0}", CDec(J001206.Text))
         End If
         J001406.Text = StrConv(J001406.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001406.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001406.Text, Nothing) = False Then        '数値でなければエラー
             J001406.Text = 0
             If v_error = False Then
                 v_error = True
@@ -327,7 +327,7 @@ Partial Public Class J07036F画
             J001406.Text = String.Format("{0:###,###,###,##0}", CDec(J001406.Text))
         End If
         J001506.Text = StrConv(J001506.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001506.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001506.Text, Nothing) = False Then        '数値でなければエラー
             J001506.Text = 0
             If v_error = False Then
                 v_error = True
@@ -337,7 +337,7 @@ Partial Public Class J07036F画
             J001506.Text = String.Format("{0:###,###,###,##0}", CDec(J001506.Text))
         End If
         J001606.Text = StrConv(J001606.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001606.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001606.Text, Nothing) = False Then        '数値でなければエラー
             J001606.Text = 0
             If v_error = False Then
                 v_error = True
@@ -348,7 +348,7 @@ Partial Public Class J07036F画
         End If
 
         J001107.Text = StrConv(J001107.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001107.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001107.Text, Nothing) = False Then        '数値でなければエラー
             J001107.Text = 0
             If v_error = False Then
                 v_error = True
@@ -358,7 +358,7 @@ Partial Public Class J07036F画
             J001107.Text = String.Format("{0:###,###,###,##0}", CDec(J001107.Text))
         End If
         J001207.Text = StrConv(J001207.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001207.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001207.Text, Nothing) = False Then        '数値でなければエラー
             J001207.Text = 0
             If v_error = False Then
                 v_error = True
@@ -368,7 +368,7 @@ Partial Public Class J07036F画
             J001207.Text = String.Format("{0:###,###,###,##0}", CDec(J001207.Text))
         End If
         J001407.Text = StrConv(J001407.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001407.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001407.Text, Nothing) = False Then        '数値でなければエラー
             J001407.Text = 0
             If v_error = False Then
                 v_error = True
@@ -378,7 +378,7 @@ Partial Public Class J07036F画
             J001407.Text = String.Format("{0:###,###,###,##0}", CDec(J001407.Text))
         End If
         J001507.Text = StrConv(J001507.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001507.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001507.Text, Nothing) = False Then        '数値でなければエラー
             J001507.Text = 0
             If v_error = False Then
                 v_error = True
@@ -388,7 +388,7 @@ Partial Public Class J07036F画
             J001507.Text = String.Format("{0:###,###,###,##0}", CDec(J001507.Text))
         End If
         J001607.Text = StrConv(J001607.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001607.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001607.Text, Nothing) = False Then        '数値でなければエラー
             J001607.Text = 0
             If v_error = False Then
                 v_error = True
@@ -399,7 +399,7 @@ Partial Public Class J07036F画
         End If
 
         J001108.Text = StrConv(J001108.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001108.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001108.Text, Nothing) = False Then        '数値でなければエラー
             J001108.Text = 0
             If v_error = False Then
                 v_error = True
@@ -409,7 +409,7 @@ Partial Public Class J07036F画
             J001108.Text = String.Format("{0:###,###,###,##0}", CDec(J001108.Text))
         End If
         J001208.Text = StrConv(J001208.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001208.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001208.Text, Nothing) = False Then        '数値でなければエラー
             J001208.Text = 0
             If v_error = False Then
                 v_error = True
@@ -419,7 +419,7 @@ Partial Public Class J07036F画
             J001208.Text = String.Format("{0:###,###,###,##0}", CDec(J001208.Text))
         End If
         J001408.Text = StrConv(J001408.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001408.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001408.Text, Nothing) = False Then        '数値でなければエラー
             J001408.Text = 0
             If v_error = False Then
                 v_error = True
@@ -429,7 +429,7 @@ Partial Public Class J07036F画
             J001408.Text = String.Format("{0:###,###,###,##0}", CDec(J001408.Text))
         End If
         J001508.Text = StrConv(J001508.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001508.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001508.Text, Nothing) = False Then        '数値でなければエラー
             J001508.Text = 0
             If v_error = False Then
                 v_error = True
@@ -439,7 +439,7 @@ Partial Public Class J07036F画
             J001508.Text = String.Format("{0:###,###,###,##0}", CDec(J001508.Text))
         End If
         J001608.Text = StrConv(J001608.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001608.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001608.Text, Nothing) = False Then        '数値でなければエラー
             J001608.Text = 0
             If v_error = False Then
                 v_error = True
@@ -450,7 +450,7 @@ Partial Public Class J07036F画
         End If
 
         J001109.Text = StrConv(J001109.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001109.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001109.Text, Nothing) = False Then        '数値でなければエラー
             J001109.Text = 0
             If v_error = False Then
                 v_error = True
@@ -460,7 +460,7 @@ Partial Public Class J07036F画
             J001109.Text = String.Format("{0:###,###,###,##0}", CDec(J001109.Text))
         End If
         J001209.Text = StrConv(J001209.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001209.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001209.Text, Nothing) = False Then        '数値でなければエラー
             J001209.Text = 0
             If v_error = False Then
                 v_error = True
@@ -470,7 +470,7 @@ Partial Public Class J07036F画
             J001209.Text = String.Format("{0:###,###,###,##0}", CDec(J001209.Text))
         End If
         J001409.Text = StrConv(J001409.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001409.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001409.Text, Nothing) = False Then        '数値でなければエラー
             J001409.Text = 0
             If v_error = False Then
                 v_error = True
@@ -480,7 +480,7 @@ Partial Public Class J07036F画
             J001409.Text = String.Format("{0:###,###,###,##0}", CDec(J001409.Text))
         End If
         J001509.Text = StrConv(J001509.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001509.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001509.Text, Nothing) = False Then        '数値でなければエラー
             J001509.Text = 0
             If v_error = False Then
                 v_error = True
@@ -490,7 +490,7 @@ Partial Public Class J07036F画
             J001509.Text = String.Format("{0:###,###,###,##0}", CDec(J001509.Text))
         End If
         J001609.Text = StrConv(J001609.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001609.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001609.Text, Nothing) = False Then        '数値でなければエラー
             J001609.Text = 0
             If v_error = False Then
                 v_error = True
@@ -501,7 +501,7 @@ Partial Public Class J07036F画
         End If
 
         J001110.Text = StrConv(J001110.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001110.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001110.Text, Nothing) = False Then        '数値でなければエラー
             J001110.Text = 0
             If v_error = False Then
                 v_error = True
@@ -511,7 +511,7 @@ Partial Public Class J07036F画
             J001110.Text = String.Format("{0:###,###,###,##0}", CDec(J001110.Text))
         End If
         J001210.Text = StrConv(J001210.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001210.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001210.Text, Nothing) = False Then        '数値でなければエラー
             J001210.Text = 0
             If v_error = False Then
                 v_error = True
@@ -521,7 +521,7 @@ Partial Public Class J07036F画
             J001210.Text = String.Format("{0:###,###,###,##0}", CDec(J001210.Text))
         End If
         J001410.Text = StrConv(J001410.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001410.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001410.Text, Nothing) = False Then        '数値でなければエラー
             J001410.Text = 0
             If v_error = False Then
                 v_error = True
@@ -531,7 +531,7 @@ Partial Public Class J07036F画
             J001410.Text = String.Format("{0:###,###,###,##0}", CDec(J001410.Text))
         End If
         J001510.Text = StrConv(J001510.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001510.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001510.Text, Nothing) = False Then        '数値でなければエラー
             J001510.Text = 0
             If v_error = False Then
                 v_error = True
@@ -541,7 +541,7 @@ Partial Public Class J07036F画
             J001510.Text = String.Format("{0:###,###,###,##0}", CDec(J001510.Text))
         End If
         J001610.Text = StrConv(J001610.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001610.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001610.Text, Nothing) = False Then        '数値でなければエラー
             J001610.Text = 0
             If v_error = False Then
                 v_error = True
@@ -552,7 +552,7 @@ Partial Public Class J07036F画
         End If
 
         J001111.Text = StrConv(J001111.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001111.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001111.Text, Nothing) = False Then        '数値でなければエラー
             J001111.Text = 0
             If v_error = False Then
                 v_error = True
@@ -562,7 +562,7 @@ Partial Public Class J07036F画
             J001111.Text = String.Format("{0:###,###,###,##0}", CDec(J001111.Text))
         End If
         J001211.Text = StrConv(J001211.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001211.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001211.Text, Nothing) = False Then        '数値でなければエラー
             J001211.Text = 0
             If v_error = False Then
                 v_error = True
@@ -572,7 +572,7 @@ Partial Public Class J07036F画
             J001211.Text = String.Format("{0:###,###,###,##0}", CDec(J001211.Text))
         End If
         J001411.Text = StrConv(J001411.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001411.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001411.Text, Nothing) = False Then        '数値でなければエラー
             J001411.Text = 0
             If v_error = False Then
                 v_error = True
@@ -582,7 +582,7 @@ Partial Public Class J07036F画
             J001411.Text = String.Format("{0:###,###,###,##0}", CDec(J001411.Text))
         End If
         J001511.Text = StrConv(J001511.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001511.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001511.Text, Nothing) = False Then        '数値でなければエラー
             J001511.Text = 0
             If v_error = False Then
                 v_error = True
@@ -592,7 +592,7 @@ Partial Public Class J07036F画
             J001511.Text = String.Format("{0:###,###,###,##0}", CDec(J001511.Text))
         End If
         J001611.Text = StrConv(J001611.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001611.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001611.Text, Nothing) = False Then        '数値でなければエラー
             J001611.Text = 0
             If v_error = False Then
                 v_error = True
@@ -603,7 +603,7 @@ Partial Public Class J07036F画
         End If
 
         J001112.Text = StrConv(J001112.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001112.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001112.Text, Nothing) = False Then        '数値でなければエラー
             J001112.Text = 0
             If v_error = False Then
                 v_error = True
@@ -613,7 +613,7 @@ Partial Public Class J07036F画
             J001112.Text = String.Format("{0:###,###,###,##0}", CDec(J001112.Text))
         End If
         J001212.Text = StrConv(J001212.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001212.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001212.Text, Nothing) = False Then        '数値でなければエラー
             J001212.Text = 0
             If v_error = False Then
                 v_error = True
@@ -623,7 +623,7 @@ Partial Public Class J07036F画
             J001212.Text = String.Format("{0:###,###,###,##0}", CDec(J001212.Text))
         End If
         J001412.Text = StrConv(J001412.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001412.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001412.Text, Nothing) = False Then        '数値でなければエラー
             J001412.Text = 0
             If v_error = False Then
                 v_error = True
@@ -633,7 +633,7 @@ Partial Public Class J07036F画
             J001412.Text = String.Format("{0:###,###,###,##0}", CDec(J001412.Text))
         End If
         J001512.Text = StrConv(J001512.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001512.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001512.Text, Nothing) = False Then        '数値でなければエラー
             J001512.Text = 0
             If v_error = False Then
                 v_error = True
@@ -643,7 +643,7 @@ Partial Public Class J07036F画
             J001512.Text = String.Format("{0:###,###,###,##0}", CDec(J001512.Text))
         End If
         J001612.Text = StrConv(J001612.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001612.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001612.Text, Nothing) = False Then        '数値でなければエラー
             J001612.Text = 0
             If v_error = False Then
                 v_error = True
@@ -654,7 +654,7 @@ Partial Public Class J07036F画
         End If
 
         J001113.Text = StrConv(J001113.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001113.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001113.Text, Nothing) = False Then        '数値でなければエラー
             J001113.Text = 0
             If v_error = False Then
                 v_error = True
@@ -664,7 +664,7 @@ Partial Public Class J07036F画
             J001113.Text = String.Format("{0:###,###,###,##0}", CDec(J001113.Text))
         End If
         J001213.Text = StrConv(J001213.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001213.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001213.Text, Nothing) = False Then        '数値でなければエラー
             J001213.Text = 0
             If v_error = False Then
                 v_error = True
@@ -674,7 +674,7 @@ Partial Public Class J07036F画
             J001213.Text = String.Format("{0:###,###,###,##0}", CDec(J001213.Text))
         End If
         J001413.Text = StrConv(J001413.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001413.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001413.Text, Nothing) = False Then        '数値でなければエラー
             J001413.Text = 0
             If v_error = False Then
                 v_error = True
@@ -684,7 +684,7 @@ Partial Public Class J07036F画
             J001413.Text = String.Format("{0:###,###,###,##0}", CDec(J001413.Text))
         End If
         J001513.Text = StrConv(J001513.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001513.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001513.Text, Nothing) = False Then        '数値でなければエラー
             J001513.Text = 0
             If v_error = False Then
                 v_error = True
@@ -694,7 +694,7 @@ Partial Public Class J07036F画
             J001513.Text = String.Format("{0:###,###,###,##0}", CDec(J001513.Text))
         End If
         J001613.Text = StrConv(J001613.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001613.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001613.Text, Nothing) = False Then        '数値でなければエラー
             J001613.Text = 0
             If v_error = False Then
                 v_error = True
@@ -705,7 +705,7 @@ Partial Public Class J07036F画
         End If
 
         J001114.Text = StrConv(J001114.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001114.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001114.Text, Nothing) = False Then        '数値でなければエラー
             J001114.Text = 0
             If v_error = False Then
                 v_error = True
@@ -715,7 +715,7 @@ Partial Public Class J07036F画
             J001114.Text = String.Format("{0:###,###,###,##0}", CDec(J001114.Text))
         End If
         J001214.Text = StrConv(J001214.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001214.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001214.Text, Nothing) = False Then        '数値でなければエラー
             J001214.Text = 0
             If v_error = False Then
                 v_error = True
@@ -725,7 +725,7 @@ Partial Public Class J07036F画
             J001214.Text = String.Format("{0:###,###,###,##0}", CDec(J001214.Text))
         End If
         J001414.Text = StrConv(J001414.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001414.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001414.Text, Nothing) = False Then        '数値でなければエラー
             J001414.Text = 0
             If v_error = False Then
                 v_error = True
@@ -735,7 +735,7 @@ Partial Public Class J07036F画
             J001414.Text = String.Format("{0:###,###,###,##0}", CDec(J001414.Text))
         End If
         J001514.Text = StrConv(J001514.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001514.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001514.Text, Nothing) = False Then        '数値でなければエラー
             J001514.Text = 0
             If v_error = False Then
                 v_error = True
@@ -745,7 +745,7 @@ Partial Public Class J07036F画
             J001514.Text = String.Format("{0:###,###,###,##0}", CDec(J001514.Text))
         End If
         J001614.Text = StrConv(J001614.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001614.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001614.Text, Nothing) = False Then        '数値でなければエラー
             J001614.Text = 0
             If v_error = False Then
                 v_error = True
@@ -756,7 +756,7 @@ Partial Public Class J07036F画
         End If
 
         J001115.Text = StrConv(J001115.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001115.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001115.Text, Nothing) = False Then        '数値でなければエラー
             J001115.Text = 0
             If v_error = False Then
                 v_error = True
@@ -766,7 +766,7 @@ Partial Public Class J07036F画
             J001115.Text = String.Format("{0:###,###,###,##0}", CDec(J001115.Text))
         End If
         J001215.Text = StrConv(J001215.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001215.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001215.Text, Nothing) = False Then        '数値でなければエラー
             J001215.Text = 0
             If v_error = False Then
                 v_error = True
@@ -776,7 +776,7 @@ Partial Public Class J07036F画
             J001215.Text = String.Format("{0:###,###,###,##0}", CDec(J001215.Text))
         End If
         J001415.Text = StrConv(J001415.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001415.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001415.Text, Nothing) = False Then        '数値でなければエラー
             J001415.Text = 0
             If v_error = False Then
                 v_error = True
@@ -786,7 +786,7 @@ Partial Public Class J07036F画
             J001415.Text = String.Format("{0:###,###,###,##0}", CDec(J001415.Text))
         End If
         J001515.Text = StrConv(J001515.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001515.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001515.Text, Nothing) = False Then        '数値でなければエラー
             J001515.Text = 0
             If v_error = False Then
                 v_error = True
@@ -796,7 +796,7 @@ Partial Public Class J07036F画
             J001515.Text = String.Format("{0:###,###,###,##0}", CDec(J001515.Text))
         End If
         J001615.Text = StrConv(J001615.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001615.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001615.Text, Nothing) = False Then        '数値でなければエラー
             J001615.Text = 0
             If v_error = False Then
                 v_error = True
@@ -807,7 +807,7 @@ Partial Public Class J07036F画
         End If
 
         J001116.Text = StrConv(J001116.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001116.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001116.Text, Nothing) = False Then        '数値でなければエラー
             J001116.Text = 0
             If v_error = False Then
                 v_error = True
@@ -817,7 +817,7 @@ Partial Public Class J07036F画
             J001116.Text = String.Format("{0:###,###,###,##0}", CDec(J001116.Text))
         End If
         J001216.Text = StrConv(J001216.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001216.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001216.Text, Nothing) = False Then        '数値でなければエラー
             J001216.Text = 0
             If v_error = False Then
                 v_error = True
@@ -827,7 +827,7 @@ Partial Public Class J07036F画
             J001216.Text = String.Format("{0:###,###,###,##0}", CDec(J001216.Text))
         End If
         J001416.Text = StrConv(J001416.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001416.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001416.Text, Nothing) = False Then        '数値でなければエラー
             J001416.Text = 0
             If v_error = False Then
                 v_error = True
@@ -837,7 +837,7 @@ Partial Public Class J07036F画
             J001416.Text = String.Format("{0:###,###,###,##0}", CDec(J001416.Text))
         End If
         J001516.Text = StrConv(J001516.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001516.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001516.Text, Nothing) = False Then        '数値でなければエラー
             J001516.Text = 0
             If v_error = False Then
                 v_error = True
@@ -847,7 +847,7 @@ Partial Public Class J07036F画
             J001516.Text = String.Format("{0:###,###,###,##0}", CDec(J001516.Text))
         End If
         J001616.Text = StrConv(J001616.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001616.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001616.Text, Nothing) = False Then        '数値でなければエラー
             J001616.Text = 0
             If v_error = False Then
                 v_error = True
@@ -858,7 +858,7 @@ Partial Public Class J07036F画
         End If
 
         J001117.Text = StrConv(J001117.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001117.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001117.Text, Nothing) = False Then        '数値でなければエラー
             J001117.Text = 0
             If v_error = False Then
                 v_error = True
@@ -868,7 +868,7 @@ Partial Public Class J07036F画
             J001117.Text = String.Format("{0:###,###,###,##0}", CDec(J001117.Text))
         End If
         J001217.Text = StrConv(J001217.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001217.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001217.Text, Nothing) = False Then        '数値でなければエラー
             J001217.Text = 0
             If v_error = False Then
                 v_error = True
@@ -878,7 +878,7 @@ Partial Public Class J07036F画
             J001217.Text = String.Format("{0:###,###,###,##0}", CDec(J001217.Text))
         End If
         J001417.Text = StrConv(J001417.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001417.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001417.Text, Nothing) = False Then        '数値でなければエラー
             J001417.Text = 0
             If v_error = False Then
                 v_error = True
@@ -888,7 +888,7 @@ Partial Public Class J07036F画
             J001417.Text = String.Format("{0:###,###,###,##0}", CDec(J001417.Text))
         End If
         J001517.Text = StrConv(J001517.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001517.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001517.Text, Nothing) = False Then        '数値でなければエラー
             J001517.Text = 0
             If v_error = False Then
                 v_error = True
@@ -898,7 +898,7 @@ Partial Public Class J07036F画
             J001517.Text = String.Format("{0:###,###,###,##0}", CDec(J001517.Text))
         End If
         J001617.Text = StrConv(J001617.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001617.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001617.Text, Nothing) = False Then        '数値でなければエラー
             J001617.Text = 0
             If v_error = False Then
                 v_error = True
@@ -909,7 +909,7 @@ Partial Public Class J07036F画
         End If
 
         J001118.Text = StrConv(J001118.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001118.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001118.Text, Nothing) = False Then        '数値でなければエラー
             J001118.Text = 0
             If v_error = False Then
                 v_error = True
@@ -919,7 +919,7 @@ Partial Public Class J07036F画
             J001118.Text = String.Format("{0:###,###,###,##0}", CDec(J001118.Text))
         End If
         J001218.Text = StrConv(J001218.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001218.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001218.Text, Nothing) = False Then        '数値でなければエラー
             J001218.Text = 0
             If v_error = False Then
                 v_error = True
@@ -929,7 +929,7 @@ Partial Public Class J07036F画
             J001218.Text = String.Format("{0:###,###,###,##0}", CDec(J001218.Text))
         End If
         J001418.Text = StrConv(J001418.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001418.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001418.Text, Nothing) = False Then        '数値でなければエラー
             J001418.Text = 0
             If v_error = False Then
                 v_error = True
@@ -939,7 +939,7 @@ Partial Public Class J07036F画
             J001418.Text = String.Format("{0:###,###,###,##0}", CDec(J001418.Text))
         End If
         J001518.Text = StrConv(J001518.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001518.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001518.Text, Nothing) = False Then        '数値でなければエラー
             J001518.Text = 0
             If v_error = False Then
                 v_error = True
@@ -949,7 +949,7 @@ Partial Public Class J07036F画
             J001518.Text = String.Format("{0:###,###,###,##0}", CDec(J001518.Text))
         End If
         J001618.Text = StrConv(J001618.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001618.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001618.Text, Nothing) = False Then        '数値でなければエラー
             J001618.Text = 0
             If v_error = False Then
                 v_error = True
@@ -963,7 +963,7 @@ Partial Public Class J07036F画
         ' J001419 and J001519. None of these groups has a J0016 field. J001618 is the last field
         ' of that kind that can take focus.
         J001119.Text = StrConv(J001119.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001119.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001119.Text, Nothing) = False Then        '数値でなければエラー
             J001119.Text = 0
             If v_error = False Then
                 v_error = True
@@ -973,7 +973,7 @@ Partial Public Class J07036F画
             J001119.Text = String.Format("{0:###,###,###,##0}", CDec(J001119.Text))
         End If
         J001219.Text = StrConv(J001219.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001219.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001219.Text, Nothing) = False Then        '数値でなければエラー
             J001219.Text = 0
             If v_error = False Then
                 v_error = True
@@ -983,7 +983,7 @@ Partial Public Class J07036F画
             J001219.Text = String.Format("{0:###,###,###,##0}", CDec(J001219.Text))
         End If
         J001419.Text = StrConv(J001419.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001419.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001419.Text, Nothing) = False Then        '数値でなければエラー
             J001419.Text = 0
             If v_error = False Then
                 v_error = True
@@ -993,7 +993,7 @@ Partial Public Class J07036F画
             J001419.Text = String.Format("{0:###,###,###,##0}", CDec(J001419.Text))
         End If
         J001519.Text = StrConv(J001519.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001519.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001519.Text, Nothing) = False Then        '数値でなければエラー
             J001519.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1004,7 +1004,7 @@ Partial Public Class J07036F画
         End If
 
         J001120.Text = StrConv(J001120.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001120.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001120.Text, Nothing) = False Then        '数値でなければエラー
             J001120.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1014,7 +1014,7 @@ Partial Public Class J07036F画
             J001120.Text = String.Format("{0:###,###,###,##0}", CDec(J001120.Text))
         End If
         J001220.Text = StrConv(J001220.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001220.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001220.Text, Nothing) = False Then        '数値でなければエラー
             J001220.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1024,7 +1024,7 @@ Partial Public Class J07036F画
             J001220.Text = String.Format("{0:###,###,###,##0}", CDec(J001220.Text))
         End If
         J001420.Text = StrConv(J001420.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001420.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001420.Text, Nothing) = False Then        '数値でなければエラー
             J001420.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1034,7 +1034,7 @@ Partial Public Class J07036F画
             J001420.Text = String.Format("{0:###,###,###,##0}", CDec(J001420.Text))
         End If
         J001520.Text = StrConv(J001520.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001520.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001520.Text, Nothing) = False Then        '数値でなければエラー
             J001520.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1045,7 +1045,7 @@ Partial Public Class J07036F画
         End If
 
         J001121.Text = StrConv(J001121.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001121.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001121.Text, Nothing) = False Then        '数値でなければエラー
             J001121.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1055,7 +1055,7 @@ Partial Public Class J07036F画
             J001121.Text = String.Format("{0:###,###,###,##0}", CDec(J001121.Text))
         End If
         J001221.Text = StrConv(J001221.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001221.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001221.Text, Nothing) = False Then        '数値でなければエラー
             J001221.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1065,7 +1065,7 @@ Partial Public Class J07036F画
             J001221.Text = String.Format("{0:###,###,###,##0}", CDec(J001221.Text))
         End If
         J001421.Text = StrConv(J001421.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001421.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001421.Text, Nothing) = False Then        '数値でなければエラー
             J001421.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1075,7 +1075,7 @@ Partial Public Class J07036F画
             J001421.Text = String.Format("{0:###,###,###,##0}", CDec(J001421.Text))
         End If
         J001521.Text = StrConv(J001521.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001521.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001521.Text, Nothing) = False Then        '数値でなければエラー
             J001521.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1086,7 +1086,7 @@ Partial Public Class J07036F画
         End If
 
         J001122.Text = StrConv(J001122.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001122.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001122.Text, Nothing) = False Then        '数値でなければエラー
             J001122.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1096,7 +1096,7 @@ Partial Public Class J07036F画
             J001122.Text = String.Format("{0:###,###,###,##0}", CDec(J001122.Text))
         End If
         J001222.Text = StrConv(J001222.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001222.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001222.Text, Nothing) = False Then        '数値でなければエラー
             J001222.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1106,7 +1106,7 @@ Partial Public Class J07036F画
             J001222.Text = String.Format("{0:###,###,###,##0}", CDec(J001222.Text))
         End If
         J001422.Text = StrConv(J001422.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001422.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001422.Text, Nothing) = False Then        '数値でなければエラー
             J001422.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1116,7 +1116,7 @@ Partial Public Class J07036F画
             J001422.Text = String.Format("{0:###,###,###,##0}", CDec(J001422.Text))
         End If
         J001522.Text = StrConv(J001522.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001522.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001522.Text, Nothing) = False Then        '数値でなければエラー
             J001522.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1127,7 +1127,7 @@ Partial Public Class J07036F画
         End If
 
         J001123.Text = StrConv(J001123.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001123.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001123.Text, Nothing) = False Then        '数値でなければエラー
             J001123.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1137,7 +1137,7 @@ Partial Public Class J07036F画
             J001123.Text = String.Format("{0:###,###,###,##0}", CDec(J001123.Text))
         End If
         J001223.Text = StrConv(J001223.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001223.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001223.Text, Nothing) = False Then        '数値でなければエラー
             J001223.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1147,7 +1147,7 @@ Partial Public Class J07036F画
             J001223.Text = String.Format("{0:###,###,###,##0}", CDec(J001223.Text))
         End If
         J001423.Text = StrConv(J001423.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001423.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001423.Text, Nothing) = False Then        '数値でなければエラー
             J001423.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1157,7 +1157,7 @@ Partial Public Class J07036F画
             J001423.Text = String.Format("{0:###,###,###,##0}", CDec(J001423.Text))
         End If
         J001523.Text = StrConv(J001523.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001523.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001523.Text, Nothing) = False Then        '数値でなければエラー
             J001523.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1168,7 +1168,7 @@ Partial Public Class J07036F画
         End If
 
         J001124.Text = StrConv(J001124.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001124.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001124.Text, Nothing) = False Then        '数値でなければエラー
             J001124.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1178,7 +1178,7 @@ Partial Public Class J07036F画
             J001124.Text = String.Format("{0:###,###,###,##0}", CDec(J001124.Text))
         End If
         J001224.Text = StrConv(J001224.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001224.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001224.Text, Nothing) = False Then        '数値でなければエラー
             J001224.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1188,7 +1188,7 @@ Partial Public Class J07036F画
             J001224.Text = String.Format("{0:###,###,###,##0}", CDec(J001224.Text))
         End If
         J001424.Text = StrConv(J001424.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001424.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001424.Text, Nothing) = False Then        '数値でなければエラー
             J001424.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1198,7 +1198,7 @@ Partial Public Class J07036F画
             J001424.Text = String.Format("{0:###,###,###,##0}", CDec(J001424.Text))
         End If
         J001524.Text = StrConv(J001524.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001524.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001524.Text, Nothing) = False Then        '数値でなければエラー
             J001524.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1209,7 +1209,7 @@ Partial Public Class J07036F画
         End If
 
         J001125.Text = StrConv(J001125.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001125.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001125.Text, Nothing) = False Then        '数値でなければエラー
             J001125.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1219,7 +1219,7 @@ Partial Public Class J07036F画
             J001125.Text = String.Format("{0:###,###,###,##0}", CDec(J001125.Text))
         End If
         J001225.Text = StrConv(J001225.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001225.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001225.Text, Nothing) = False Then        '数値でなければエラー
             J001225.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1229,7 +1229,7 @@ Partial Public Class J07036F画
             J001225.Text = String.Format("{0:###,###,###,##0}", CDec(J001225.Text))
         End If
         J001425.Text = StrConv(J001425.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001425.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001425.Text, Nothing) = False Then        '数値でなければエラー
             J001425.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1239,7 +1239,7 @@ Partial Public Class J07036F画
             J001425.Text = String.Format("{0:###,###,###,##0}", CDec(J001425.Text))
         End If
         J001525.Text = StrConv(J001525.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001525.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001525.Text, Nothing) = False Then        '数値でなければエラー
             J001525.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1250,7 +1250,7 @@ Partial Public Class J07036F画
         End If
 
         J001126.Text = StrConv(J001126.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001126.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001126.Text, Nothing) = False Then        '数値でなければエラー
             J001126.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1260,7 +1260,7 @@ Partial Public Class J07036F画
             J001126.Text = String.Format("{0:###,###,###,##0}", CDec(J001126.Text))
         End If
         J001226.Text = StrConv(J001226.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001226.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001226.Text, Nothing) = False Then        '数値でなければエラー
             J001226.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1270,7 +1270,7 @@ Partial Public Class J07036F画
             J001226.Text = String.Format("{0:###,###,###,##0}", CDec(J001226.Text))
         End If
         J001426.Text = StrConv(J001426.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001426.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001426.Text, Nothing) = False Then        '数値でなければエラー
             J001426.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1280,7 +1280,7 @@ Partial Public Class J07036F画
             J001426.Text = String.Format("{0:###,###,###,##0}", CDec(J001426.Text))
         End If
         J001526.Text = StrConv(J001526.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001526.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001526.Text, Nothing) = False Then        '数値でなければエラー
             J001526.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1291,7 +1291,7 @@ Partial Public Class J07036F画
         End If
 
         J001127.Text = StrConv(J001127.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001127.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001127.Text, Nothing) = False Then        '数値でなければエラー
             J001127.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1301,7 +1301,7 @@ Partial Public Class J07036F画
             J001127.Text = String.Format("{0:###,###,###,##0}", CDec(J001127.Text))
         End If
         J001227.Text = StrConv(J001227.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001227.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001227.Text, Nothing) = False Then        '数値でなければエラー
             J001227.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1311,7 +1311,7 @@ Partial Public Class J07036F画
             J001227.Text = String.Format("{0:###,###,###,##0}", CDec(J001227.Text))
         End If
         J001427.Text = StrConv(J001427.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001427.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001427.Text, Nothing) = False Then        '数値でなければエラー
             J001427.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1321,7 +1321,7 @@ Partial Public Class J07036F画
             J001427.Text = String.Format("{0:###,###,###,##0}", CDec(J001427.Text))
         End If
         J001527.Text = StrConv(J001527.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001527.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001527.Text, Nothing) = False Then        '数値でなければエラー
             J001527.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1332,7 +1332,7 @@ Partial Public Class J07036F画
         End If
 
         J001128.Text = StrConv(J001128.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001128.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001128.Text, Nothing) = False Then        '数値でなければエラー
             J001128.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1342,7 +1342,7 @@ Partial Public Class J07036F画
             J001128.Text = String.Format("{0:###,###,###,##0}", CDec(J001128.Text))
         End If
         J001228.Text = StrConv(J001228.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001228.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001228.Text, Nothing) = False Then        '数値でなければエラー
             J001228.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1352,7 +1352,7 @@ Partial Public Class J07036F画
             J001228.Text = String.Format("{0:###,###,###,##0}", CDec(J001228.Text))
         End If
         J001428.Text = StrConv(J001428.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001428.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001428.Text, Nothing) = False Then        '数値でなければエラー
             J001428.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1362,7 +1362,7 @@ Partial Public Class J07036F画
             J001428.Text = String.Format("{0:###,###,###,##0}", CDec(J001428.Text))
         End If
         J001528.Text = StrConv(J001528.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001528.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001528.Text, Nothing) = False Then        '数値でなければエラー
             J001528.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1373,7 +1373,7 @@ Partial Public Class J07036F画
         End If
 
         J001129.Text = StrConv(J001129.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001129.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001129.Text, Nothing) = False Then        '数値でなければエラー
             J001129.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1383,7 +1383,7 @@ Partial Public Class J07036F画
             J001129.Text = String.Format("{0:###,###,###,##0}", CDec(J001129.Text))
         End If
         J001229.Text = StrConv(J001229.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001229.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001229.Text, Nothing) = False Then        '数値でなければエラー
             J001229.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1393,7 +1393,7 @@ Partial Public Class J07036F画
             J001229.Text = String.Format("{0:###,###,###,##0}", CDec(J001229.Text))
         End If
         J001429.Text = StrConv(J001429.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001429.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001429.Text, Nothing) = False Then        '数値でなければエラー
             J001429.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1403,7 +1403,7 @@ Partial Public Class J07036F画
             J001429.Text = String.Format("{0:###,###,###,##0}", CDec(J001429.Text))
         End If
         J001529.Text = StrConv(J001529.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001529.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001529.Text, Nothing) = False Then        '数値でなければエラー
             J001529.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1414,7 +1414,7 @@ Partial Public Class J07036F画
         End If
 
         J001130.Text = StrConv(J001130.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001130.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001130.Text, Nothing) = False Then        '数値でなければエラー
             J001130.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1424,7 +1424,7 @@ Partial Public Class J07036F画
             J001130.Text = String.Format("{0:###,###,###,##0}", CDec(J001130.Text))
         End If
         J001230.Text = StrConv(J001230.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001230.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001230.Text, Nothing) = False Then        '数値でなければエラー
             J001230.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1434,7 +1434,7 @@ Partial Public Class J07036F画
             J001230.Text = String.Format("{0:###,###,###,##0}", CDec(J001230.Text))
         End If
         J001430.Text = StrConv(J001430.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001430.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001430.Text, Nothing) = False Then        '数値でなければエラー
             J001430.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1444,7 +1444,7 @@ Partial Public Class J07036F画
             J001430.Text = String.Format("{0:###,###,###,##0}", CDec(J001430.Text))
         End If
         J001530.Text = StrConv(J001530.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001530.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001530.Text, Nothing) = False Then        '数値でなければエラー
             J001530.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1455,7 +1455,7 @@ Partial Public Class J07036F画
         End If
 
         J001131.Text = StrConv(J001131.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001131.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001131.Text, Nothing) = False Then        '数値でなければエラー
             J001131.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1465,7 +1465,7 @@ Partial Public Class J07036F画
             J001131.Text = String.Format("{0:###,###,###,##0}", CDec(J001131.Text))
         End If
         J001231.Text = StrConv(J001231.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001231.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001231.Text, Nothing) = False Then        '数値でなければエラー
             J001231.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1475,7 +1475,7 @@ Partial Public Class J07036F画
             J001231.Text = String.Format("{0:###,###,###,##0}", CDec(J001231.Text))
         End If
         J001431.Text = StrConv(J001431.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001431.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001431.Text, Nothing) = False Then        '数値でなければエラー
             J001431.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1485,7 +1485,7 @@ Partial Public Class J07036F画
             J001431.Text = String.Format("{0:###,###,###,##0}", CDec(J001431.Text))
         End If
         J001531.Text = StrConv(J001531.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001531.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001531.Text, Nothing) = False Then        '数値でなければエラー
             J001531.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1496,7 +1496,7 @@ Partial Public Class J07036F画
         End If
 
         J001132.Text = StrConv(J001132.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001132.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001132.Text, Nothing) = False Then        '数値でなければエラー
             J001132.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1506,7 +1506,7 @@ Partial Public Class J07036F画
             J001132.Text = String.Format("{0:###,###,###,##0}", CDec(J001132.Text))
         End If
         J001232.Text = StrConv(J001232.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001232.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001232.Text, Nothing) = False Then        '数値でなければエラー
             J001232.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1516,7 +1516,7 @@ Partial Public Class J07036F画
             J001232.Text = String.Format("{0:###,###,###,##0}", CDec(J001232.Text))
         End If
         J001432.Text = StrConv(J001432.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001432.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001432.Text, Nothing) = False Then        '数値でなければエラー
             J001432.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1526,7 +1526,7 @@ Partial Public Class J07036F画
             J001432.Text = String.Format("{0:###,###,###,##0}", CDec(J001432.Text))
         End If
         J001532.Text = StrConv(J001532.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001532.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001532.Text, Nothing) = False Then        '数値でなければエラー
             J001532.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1537,7 +1537,7 @@ Partial Public Class J07036F画
         End If
 
         J001133.Text = StrConv(J001133.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001133.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001133.Text, Nothing) = False Then        '数値でなければエラー
             J001133.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1547,7 +1547,7 @@ Partial Public Class J07036F画
             J001133.Text = String.Format("{0:###,###,###,##0}", CDec(J001133.Text))
         End If
         J001233.Text = StrConv(J001233.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001233.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001233.Text, Nothing) = False Then        '数値でなければエラー
             J001233.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1557,7 +1557,7 @@ Partial Public Class J07036F画
             J001233.Text = String.Format("{0:###,###,###,##0}", CDec(J001233.Text))
         End If
         J001433.Text = StrConv(J001433.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001433.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001433.Text, Nothing) = False Then        '数値でなければエラー
             J001433.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1567,7 +1567,7 @@ Partial Public Class J07036F画
             J001433.Text = String.Format("{0:###,###,###,##0}", CDec(J001433.Text))
         End If
         J001533.Text = StrConv(J001533.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001533.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001533.Text, Nothing) = False Then        '数値でなければエラー
             J001533.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1578,7 +1578,7 @@ Partial Public Class J07036F画
         End If
 
         J001134.Text = StrConv(J001134.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001134.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001134.Text, Nothing) = False Then        '数値でなければエラー
             J001134.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1588,7 +1588,7 @@ Partial Public Class J07036F画
             J001134.Text = String.Format("{0:###,###,###,##0}", CDec(J001134.Text))
         End If
         J001234.Text = StrConv(J001234.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001234.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001234.Text, Nothing) = False Then        '数値でなければエラー
             J001234.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1598,7 +1598,7 @@ Partial Public Class J07036F画
             J001234.Text = String.Format("{0:###,###,###,##0}", CDec(J001234.Text))
         End If
         J001434.Text = StrConv(J001434.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001434.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001434.Text, Nothing) = False Then        '数値でなければエラー
             J001434.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1608,7 +1608,7 @@ Partial Public Class J07036F画
             J001434.Text = String.Format("{0:###,###,###,##0}", CDec(J001434.Text))
         End If
         J001534.Text = StrConv(J001534.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001534.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001534.Text, Nothing) = False Then        '数値でなければエラー
             J001534.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1619,7 +1619,7 @@ Partial Public Class J07036F画
         End If
 
         J001135.Text = StrConv(J001135.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001135.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001135.Text, Nothing) = False Then        '数値でなければエラー
             J001135.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1629,7 +1629,7 @@ Partial Public Class J07036F画
             J001135.Text = String.Format("{0:###,###,###,##0}", CDec(J001135.Text))
         End If
         J001235.Text = StrConv(J001235.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001235.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001235.Text, Nothing) = False Then        '数値でなければエラー
             J001235.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1639,7 +1639,7 @@ Partial Public Class J07036F画
             J001235.Text = String.Format("{0:###,###,###,##0}", CDec(J001235.Text))
         End If
         J001435.Text = StrConv(J001435.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001435.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001435.Text, Nothing) = False Then        '数値でなければエラー
             J001435.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1649,7 +1649,7 @@ Partial Public Class J07036F画
             J001435.Text = String.Format("{0:###,###,###,##0}", CDec(J001435.Text))
         End If
         J001535.Text = StrConv(J001535.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001535.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001535.Text, Nothing) = False Then        '数値でなければエラー
             J001535.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1660,7 +1660,7 @@ Partial Public Class J07036F画
         End If
 
         J001136.Text = StrConv(J001136.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001136.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001136.Text, Nothing) = False Then        '数値でなければエラー
             J001136.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1670,7 +1670,7 @@ Partial Public Class J07036F画
             J001136.Text = String.Format("{0:###,###,###,##0}", CDec(J001136.Text))
         End If
         J001236.Text = StrConv(J001236.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001236.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001236.Text, Nothing) = False Then        '数値でなければエラー
             J001236.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1680,7 +1680,7 @@ Partial Public Class J07036F画
             J001236.Text = String.Format("{0:###,###,###,##0}", CDec(J001236.Text))
         End If
         J001436.Text = StrConv(J001436.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001436.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001436.Text, Nothing) = False Then        '数値でなければエラー
             J001436.Text = 0
             If v_error = False Then
                 v_error = True
@@ -1690,7 +1690,7 @@ Partial Public Class J07036F画
             J001436.Text = String.Format("{0:###,###,###,##0}", CDec(J001436.Text))
         End If
         J001536.Text = StrConv(J001536.Text, vbNarrow) '数値を半角に変換
-        If IsNumeric(J001536.Text) = False Then        '数値でなければエラー
+        If Decimal.TryParse(J001536.Text, Nothing) = False Then        '数値でなければエラー
             J001536.Text = 0
             If v_error = False Then
                 v_error = True

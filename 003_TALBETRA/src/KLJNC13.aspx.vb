@@ -35,7 +35,7 @@ Partial Public Class TALRORA13画
         J1011.Text = StrConv(J1011.Text, VbStrConv.Narrow)
         ' An empty box fails this test. A blank field is therefore treated as an error and set to
         ' 0, not left empty.
-        If Not IsNumeric(J1011.Text) Then
+        If Not Decimal.TryParse(J1011.Text, Nothing) Then
             ' Assigning the Integer 0 stores the text "0". That is already what the format below
             ' gives for zero, so a zeroed box needs no further formatting. Whatever the user typed
             ' in this box is lost.
@@ -61,7 +61,7 @@ Partial Public Class TALRORA13画
         ' Same convert, check, format steps as J1011. Any change to that rule has to be repeated
         ' in all 126 blocks, keeping the conversion ahead of both the check and the parse.
         J1012.Text = StrConv(J1012.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J1012.Text) Then
+        If Not Decimal.TryParse(J1012.Text, Nothing) Then
             J1012.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -75,7 +75,7 @@ Partial Public Class TALRORA13画
         End If
 
         J1013.Text = StrConv(J1013.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J1013.Text) Then
+        If Not Decimal.TryParse(J1013.Text, Nothing) Then
             J1013.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -86,7 +86,7 @@ Partial Public Class TALRORA13画
         End If
 
         J1021.Text = StrConv(J1021.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J1021.Text) Then
+        If Not Decimal.TryParse(J1021.Text, Nothing) Then
             J1021.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -97,7 +97,7 @@ Partial Public Class TALRORA13画
         End If
 
         J1022.Text = StrConv(J1022.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J1022.Text) Then
+        If Not Decimal.TryParse(J1022.Text, Nothing) Then
             J1022.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -108,7 +108,7 @@ Partial Public Class TALRORA13画
         End If
 
         J1023.Text = StrConv(J1023.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J1023.Text) Then
+        If Not Decimal.TryParse(J1023.Text, Nothing) Then
             J1023.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -119,7 +119,7 @@ Partial Public Class TALRORA13画
         End If
 
         J1031.Text = StrConv(J1031.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J1031.Text) Then
+        If Not Decimal.TryParse(J1031.Text, Nothing) Then
             J1031.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -130,7 +130,7 @@ Partial Public Class TALRORA13画
         End If
 
         J1032.Text = StrConv(J1032.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J1032.Text) Then
+        If Not Decimal.TryParse(J1032.Text, Nothing) Then
             J1032.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -141,7 +141,7 @@ Partial Public Class TALRORA13画
         End If
 
         J1033.Text = StrConv(J1033.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J1033.Text) Then
+        If Not Decimal.TryParse(J1033.Text, Nothing) Then
             J1033.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -154,7 +154,7 @@ Partial Public Class TALRORA13画
         ' The rows run 01, 02, 03, then 05, 06, 07 in every group. Keep that row order when adding
         ' a block so the focus ranking stays row by row.
         J1051.Text = StrConv(J1051.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J1051.Text) Then
+        If Not Decimal.TryParse(J1051.Text, Nothing) Then
             J1051.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -165,7 +165,7 @@ Partial Public Class TALRORA13画
         End If
 
         J1052.Text = StrConv(J1052.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J1052.Text) Then
+        If Not Decimal.TryParse(J1052.Text, Nothing) Then
             J1052.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -176,7 +176,7 @@ Partial Public Class TALRORA13画
         End If
 
         J1053.Text = StrConv(J1053.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J1053.Text) Then
+        If Not Decimal.TryParse(J1053.Text, Nothing) Then
             J1053.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -187,7 +187,7 @@ Partial Public Class TALRORA13画
         End If
 
         J1061.Text = StrConv(J1061.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J1061.Text) Then
+        If Not Decimal.TryParse(J1061.Text, Nothing) Then
             J1061.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -198,7 +198,7 @@ Partial Public Class TALRORA13画
         End If
 
         J1062.Text = StrConv(J1062.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J1062.Text) Then
+        If Not Decimal.TryParse(J1062.Text, Nothing) Then
             J1062.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -209,7 +209,7 @@ Partial Public Class TALRORA13画
         End If
 
         J1063.Text = StrConv(J1063.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J1063.Text) Then
+        If Not Decimal.TryParse(J1063.Text, Nothing) Then
             J1063.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -220,7 +220,7 @@ Partial Public Class TALRORA13画
         End If
 
         J1071.Text = StrConv(J1071.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J1071.Text) Then
+        If Not Decimal.TryParse(J1071.Text, Nothing) Then
             J1071.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -231,7 +231,7 @@ Partial Public Class TALRORA13画
         End If
 
         J1072.Text = StrConv(J1072.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J1072.Text) Then
+        If Not Decimal.TryParse(J1072.Text, Nothing) Then
             J1072.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -242,7 +242,7 @@ Partial Public Class TALRORA13画
         End If
 
         J1073.Text = StrConv(J1073.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J1073.Text) Then
+        If Not Decimal.TryParse(J1073.Text, Nothing) Then
             J1073.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -256,7 +256,7 @@ Partial Public Class TALRORA13画
         ' bad J2, J7, J3, J5 or J4 box. With J6011 and J2011 both invalid, focus lands on J6011
         ' even though J2011 sorts first by name.
         J6011.Text = StrConv(J6011.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J6011.Text) Then
+        If Not Decimal.TryParse(J6011.Text, Nothing) Then
             J6011.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -267,7 +267,7 @@ Partial Public Class TALRORA13画
         End If
 
         J6012.Text = StrConv(J6012.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J6012.Text) Then
+        If Not Decimal.TryParse(J6012.Text, Nothing) Then
             J6012.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -278,7 +278,7 @@ Partial Public Class TALRORA13画
         End If
 
         J6013.Text = StrConv(J6013.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J6013.Text) Then
+        If Not Decimal.TryParse(J6013.Text, Nothing) Then
             J6013.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -289,7 +289,7 @@ Partial Public Class TALRORA13画
         End If
 
         J6021.Text = StrConv(J6021.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J6021.Text) Then
+        If Not Decimal.TryParse(J6021.Text, Nothing) Then
             J6021.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -300,7 +300,7 @@ Partial Public Class TALRORA13画
         End If
 
         J6022.Text = StrConv(J6022.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J6022.Text) Then
+        If Not Decimal.TryParse(J6022.Text, Nothing) Then
             J6022.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -311,7 +311,7 @@ Partial Public Class TALRORA13画
         End If
 
         J6023.Text = StrConv(J6023.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J6023.Text) Then
+        If Not Decimal.TryParse(J6023.Text, Nothing) Then
             J6023.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -322,7 +322,7 @@ Partial Public Class TALRORA13画
         End If
 
         J6031.Text = StrConv(J6031.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J6031.Text) Then
+        If Not Decimal.TryParse(J6031.Text, Nothing) Then
             J6031.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -333,7 +333,7 @@ Partial Public Class TALRORA13画
         End If
 
         J6032.Text = StrConv(J6032.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J6032.Text) Then
+        If Not Decimal.TryParse(J6032.Text, Nothing) Then
             J6032.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -344,7 +344,7 @@ Partial Public Class TALRORA13画
         End If
 
         J6033.Text = StrConv(J6033.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J6033.Text) Then
+        If Not Decimal.TryParse(J6033.Text, Nothing) Then
             J6033.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -355,7 +355,7 @@ Partial Public Class TALRORA13画
         End If
 
         J6051.Text = StrConv(J6051.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J6051.Text) Then
+        If Not Decimal.TryParse(J6051.Text, Nothing) Then
             J6051.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -366,7 +366,7 @@ Partial Public Class TALRORA13画
         End If
 
         J6052.Text = StrConv(J6052.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J6052.Text) Then
+        If Not Decimal.TryParse(J6052.Text, Nothing) Then
             J6052.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -377,7 +377,7 @@ Partial Public Class TALRORA13画
         End If
 
         J6053.Text = StrConv(J6053.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J6053.Text) Then
+        If Not Decimal.TryParse(J6053.Text, Nothing) Then
             J6053.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -388,7 +388,7 @@ Partial Public Class TALRORA13画
         End If
 
         J6061.Text = StrConv(J6061.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J6061.Text) Then
+        If Not Decimal.TryParse(J6061.Text, Nothing) Then
             J6061.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -399,7 +399,7 @@ Partial Public Class TALRORA13画
         End If
 
         J6062.Text = StrConv(J6062.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J6062.Text) Then
+        If Not Decimal.TryParse(J6062.Text, Nothing) Then
             J6062.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -410,7 +410,7 @@ Partial Public Class TALRORA13画
         End If
 
         J6063.Text = StrConv(J6063.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J6063.Text) Then
+        If Not Decimal.TryParse(J6063.Text, Nothing) Then
             J6063.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -421,7 +421,7 @@ Partial Public Class TALRORA13画
         End If
 
         J6071.Text = StrConv(J6071.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J6071.Text) Then
+        If Not Decimal.TryParse(J6071.Text, Nothing) Then
             J6071.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -432,7 +432,7 @@ Partial Public Class TALRORA13画
         End If
 
         J6072.Text = StrConv(J6072.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J6072.Text) Then
+        If Not Decimal.TryParse(J6072.Text, Nothing) Then
             J6072.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -443,7 +443,7 @@ Partial Public Class TALRORA13画
         End If
 
         J6073.Text = StrConv(J6073.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J6073.Text) Then
+        If Not Decimal.TryParse(J6073.Text, Nothing) Then
             J6073.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -455,7 +455,7 @@ Partial Public Class TALRORA13画
 
         ' J2 fields run third. They get focus only when every J1 and J6 box passed.
         J2011.Text = StrConv(J2011.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J2011.Text) Then
+        If Not Decimal.TryParse(J2011.Text, Nothing) Then
             J2011.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -466,7 +466,7 @@ Partial Public Class TALRORA13画
         End If
 
         J2012.Text = StrConv(J2012.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J2012.Text) Then
+        If Not Decimal.TryParse(J2012.Text, Nothing) Then
             J2012.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -477,7 +477,7 @@ Partial Public Class TALRORA13画
         End If
 
         J2013.Text = StrConv(J2013.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J2013.Text) Then
+        If Not Decimal.TryParse(J2013.Text, Nothing) Then
             J2013.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -488,7 +488,7 @@ Partial Public Class TALRORA13画
         End If
 
         J2021.Text = StrConv(J2021.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J2021.Text) Then
+        If Not Decimal.TryParse(J2021.Text, Nothing) Then
             J2021.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -499,7 +499,7 @@ Partial Public Class TALRORA13画
         End If
 
         J2022.Text = StrConv(J2022.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J2022.Text) Then
+        If Not Decimal.TryParse(J2022.Text, Nothing) Then
             J2022.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -510,7 +510,7 @@ Partial Public Class TALRORA13画
         End If
 
         J2023.Text = StrConv(J2023.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J2023.Text) Then
+        If Not Decimal.TryParse(J2023.Text, Nothing) Then
             J2023.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -521,7 +521,7 @@ Partial Public Class TALRORA13画
         End If
 
         J2031.Text = StrConv(J2031.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J2031.Text) Then
+        If Not Decimal.TryParse(J2031.Text, Nothing) Then
             J2031.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -532,7 +532,7 @@ Partial Public Class TALRORA13画
         End If
 
         J2032.Text = StrConv(J2032.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J2032.Text) Then
+        If Not Decimal.TryParse(J2032.Text, Nothing) Then
             J2032.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -543,7 +543,7 @@ Partial Public Class TALRORA13画
         End If
 
         J2033.Text = StrConv(J2033.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J2033.Text) Then
+        If Not Decimal.TryParse(J2033.Text, Nothing) Then
             J2033.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -554,7 +554,7 @@ Partial Public Class TALRORA13画
         End If
 
         J2051.Text = StrConv(J2051.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J2051.Text) Then
+        If Not Decimal.TryParse(J2051.Text, Nothing) Then
             J2051.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -565,7 +565,7 @@ Partial Public Class TALRORA13画
         End If
 
         J2052.Text = StrConv(J2052.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J2052.Text) Then
+        If Not Decimal.TryParse(J2052.Text, Nothing) Then
             J2052.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -576,7 +576,7 @@ Partial Public Class TALRORA13画
         End If
 
         J2053.Text = StrConv(J2053.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J2053.Text) Then
+        If Not Decimal.TryParse(J2053.Text, Nothing) Then
             J2053.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -587,7 +587,7 @@ Partial Public Class TALRORA13画
         End If
 
         J2061.Text = StrConv(J2061.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J2061.Text) Then
+        If Not Decimal.TryParse(J2061.Text, Nothing) Then
             J2061.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -598,7 +598,7 @@ Partial Public Class TALRORA13画
         End If
 
         J2062.Text = StrConv(J2062.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J2062.Text) Then
+        If Not Decimal.TryParse(J2062.Text, Nothing) Then
             J2062.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -609,7 +609,7 @@ Partial Public Class TALRORA13画
         End If
 
         J2063.Text = StrConv(J2063.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J2063.Text) Then
+        If Not Decimal.TryParse(J2063.Text, Nothing) Then
             J2063.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -620,7 +620,7 @@ Partial Public Class TALRORA13画
         End If
 
         J2071.Text = StrConv(J2071.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J2071.Text) Then
+        If Not Decimal.TryParse(J2071.Text, Nothing) Then
             J2071.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -631,7 +631,7 @@ Partial Public Class TALRORA13画
         End If
 
         J2072.Text = StrConv(J2072.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J2072.Text) Then
+        If Not Decimal.TryParse(J2072.Text, Nothing) Then
             J2072.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -642,7 +642,7 @@ Partial Public Class TALRORA13画
         End If
 
         J2073.Text = StrConv(J2073.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J2073.Text) Then
+        If Not Decimal.TryParse(J2073.Text, Nothing) Then
             J2073.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -655,7 +655,7 @@ Partial Public Class TALRORA13画
         ' J7 fields run fourth, after J1, J6 and J2. A bad J7 box outranks any bad J3, J5 or J4
         ' box for focus.
         J7011.Text = StrConv(J7011.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J7011.Text) Then
+        If Not Decimal.TryParse(J7011.Text, Nothing) Then
             J7011.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -666,7 +666,7 @@ Partial Public Class TALRORA13画
         End If
 
         J7012.Text = StrConv(J7012.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J7012.Text) Then
+        If Not Decimal.TryParse(J7012.Text, Nothing) Then
             J7012.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -677,7 +677,7 @@ Partial Public Class TALRORA13画
         End If
 
         J7013.Text = StrConv(J7013.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J7013.Text) Then
+        If Not Decimal.TryParse(J7013.Text, Nothing) Then
             J7013.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -688,7 +688,7 @@ Partial Public Class TALRORA13画
         End If
 
         J7021.Text = StrConv(J7021.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J7021.Text) Then
+        If Not Decimal.TryParse(J7021.Text, Nothing) Then
             J7021.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -699,7 +699,7 @@ Partial Public Class TALRORA13画
         End If
 
         J7022.Text = StrConv(J7022.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J7022.Text) Then
+        If Not Decimal.TryParse(J7022.Text, Nothing) Then
             J7022.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -710,7 +710,7 @@ Partial Public Class TALRORA13画
         End If
 
         J7023.Text = StrConv(J7023.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J7023.Text) Then
+        If Not Decimal.TryParse(J7023.Text, Nothing) Then
             J7023.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -721,7 +721,7 @@ Partial Public Class TALRORA13画
         End If
 
         J7031.Text = StrConv(J7031.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J7031.Text) Then
+        If Not Decimal.TryParse(J7031.Text, Nothing) Then
             J7031.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -732,7 +732,7 @@ Partial Public Class TALRORA13画
         End If
 
         J7032.Text = StrConv(J7032.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J7032.Text) Then
+        If Not Decimal.TryParse(J7032.Text, Nothing) Then
             J7032.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -743,7 +743,7 @@ Partial Public Class TALRORA13画
         End If
 
         J7033.Text = StrConv(J7033.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J7033.Text) Then
+        If Not Decimal.TryParse(J7033.Text, Nothing) Then
             J7033.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -754,7 +754,7 @@ Partial Public Class TALRORA13画
         End If
 
         J7051.Text = StrConv(J7051.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J7051.Text) Then
+        If Not Decimal.TryParse(J7051.Text, Nothing) Then
             J7051.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -765,7 +765,7 @@ Partial Public Class TALRORA13画
         End If
 
         J7052.Text = StrConv(J7052.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J7052.Text) Then
+        If Not Decimal.TryParse(J7052.Text, Nothing) Then
             J7052.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -776,7 +776,7 @@ Partial Public Class TALRORA13画
         End If
 
         J7053.Text = StrConv(J7053.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J7053.Text) Then
+        If Not Decimal.TryParse(J7053.Text, Nothing) Then
             J7053.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -787,7 +787,7 @@ Partial Public Class TALRORA13画
         End If
 
         J7061.Text = StrConv(J7061.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J7061.Text) Then
+        If Not Decimal.TryParse(J7061.Text, Nothing) Then
             J7061.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -798,7 +798,7 @@ Partial Public Class TALRORA13画
         End If
 
         J7062.Text = StrConv(J7062.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J7062.Text) Then
+        If Not Decimal.TryParse(J7062.Text, Nothing) Then
             J7062.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -809,7 +809,7 @@ Partial Public Class TALRORA13画
         End If
 
         J7063.Text = StrConv(J7063.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J7063.Text) Then
+        If Not Decimal.TryParse(J7063.Text, Nothing) Then
             J7063.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -820,7 +820,7 @@ Partial Public Class TALRORA13画
         End If
 
         J7071.Text = StrConv(J7071.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J7071.Text) Then
+        If Not Decimal.TryParse(J7071.Text, Nothing) Then
             J7071.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -831,7 +831,7 @@ Partial Public Class TALRORA13画
         End If
 
         J7072.Text = StrConv(J7072.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J7072.Text) Then
+        If Not Decimal.TryParse(J7072.Text, Nothing) Then
             J7072.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -842,7 +842,7 @@ Partial Public Class TALRORA13画
         End If
 
         J7073.Text = StrConv(J7073.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J7073.Text) Then
+        If Not Decimal.TryParse(J7073.Text, Nothing) Then
             J7073.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -854,7 +854,7 @@ Partial Public Class TALRORA13画
 
         ' J3 fields run fifth. They get focus only when all J1, J6, J2 and J7 boxes passed.
         J3011.Text = StrConv(J3011.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J3011.Text) Then
+        If Not Decimal.TryParse(J3011.Text, Nothing) Then
             J3011.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -865,7 +865,7 @@ Partial Public Class TALRORA13画
         End If
 
         J3012.Text = StrConv(J3012.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J3012.Text) Then
+        If Not Decimal.TryParse(J3012.Text, Nothing) Then
             J3012.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -876,7 +876,7 @@ Partial Public Class TALRORA13画
         End If
 
         J3013.Text = StrConv(J3013.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J3013.Text) Then
+        If Not Decimal.TryParse(J3013.Text, Nothing) Then
             J3013.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -887,7 +887,7 @@ Partial Public Class TALRORA13画
         End If
 
         J3021.Text = StrConv(J3021.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J3021.Text) Then
+        If Not Decimal.TryParse(J3021.Text, Nothing) Then
             J3021.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -898,7 +898,7 @@ Partial Public Class TALRORA13画
         End If
 
         J3022.Text = StrConv(J3022.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J3022.Text) Then
+        If Not Decimal.TryParse(J3022.Text, Nothing) Then
             J3022.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -909,7 +909,7 @@ Partial Public Class TALRORA13画
         End If
 
         J3023.Text = StrConv(J3023.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J3023.Text) Then
+        If Not Decimal.TryParse(J3023.Text, Nothing) Then
             J3023.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -920,7 +920,7 @@ Partial Public Class TALRORA13画
         End If
 
         J3031.Text = StrConv(J3031.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J3031.Text) Then
+        If Not Decimal.TryParse(J3031.Text, Nothing) Then
             J3031.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -931,7 +931,7 @@ Partial Public Class TALRORA13画
         End If
 
         J3032.Text = StrConv(J3032.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J3032.Text) Then
+        If Not Decimal.TryParse(J3032.Text, Nothing) Then
             J3032.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -942,7 +942,7 @@ Partial Public Class TALRORA13画
         End If
 
         J3033.Text = StrConv(J3033.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J3033.Text) Then
+        If Not Decimal.TryParse(J3033.Text, Nothing) Then
             J3033.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -953,7 +953,7 @@ Partial Public Class TALRORA13画
         End If
 
         J3051.Text = StrConv(J3051.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J3051.Text) Then
+        If Not Decimal.TryParse(J3051.Text, Nothing) Then
             J3051.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -964,7 +964,7 @@ Partial Public Class TALRORA13画
         End If
 
         J3052.Text = StrConv(J3052.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J3052.Text) Then
+        If Not Decimal.TryParse(J3052.Text, Nothing) Then
             J3052.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -975,7 +975,7 @@ Partial Public Class TALRORA13画
         End If
 
         J3053.Text = StrConv(J3053.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J3053.Text) Then
+        If Not Decimal.TryParse(J3053.Text, Nothing) Then
             J3053.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -986,7 +986,7 @@ Partial Public Class TALRORA13画
         End If
 
         J3061.Text = StrConv(J3061.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J3061.Text) Then
+        If Not Decimal.TryParse(J3061.Text, Nothing) Then
             J3061.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -997,7 +997,7 @@ Partial Public Class TALRORA13画
         End If
 
         J3062.Text = StrConv(J3062.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J3062.Text) Then
+        If Not Decimal.TryParse(J3062.Text, Nothing) Then
             J3062.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -1008,7 +1008,7 @@ Partial Public Class TALRORA13画
         End If
 
         J3063.Text = StrConv(J3063.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J3063.Text) Then
+        If Not Decimal.TryParse(J3063.Text, Nothing) Then
             J3063.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -1019,7 +1019,7 @@ Partial Public Class TALRORA13画
         End If
 
         J3071.Text = StrConv(J3071.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J3071.Text) Then
+        If Not Decimal.TryParse(J3071.Text, Nothing) Then
             J3071.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -1030,7 +1030,7 @@ Partial Public Class TALRORA13画
         End If
 
         J3072.Text = StrConv(J3072.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J3072.Text) Then
+        If Not Decimal.TryParse(J3072.Text, Nothing) Then
             J3072.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -1041,7 +1041,7 @@ Partial Public Class TALRORA13画
         End If
 
         J3073.Text = StrConv(J3073.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J3073.Text) Then
+        If Not Decimal.TryParse(J3073.Text, Nothing) Then
             J3073.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -1053,7 +1053,7 @@ Partial Public Class TALRORA13画
 
         ' J5 fields run sixth, ahead of J4. A bad J5073 takes focus before a bad J4011.
         J5011.Text = StrConv(J5011.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J5011.Text) Then
+        If Not Decimal.TryParse(J5011.Text, Nothing) Then
             J5011.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -1064,7 +1064,7 @@ Partial Public Class TALRORA13画
         End If
 
         J5012.Text = StrConv(J5012.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J5012.Text) Then
+        If Not Decimal.TryParse(J5012.Text, Nothing) Then
             J5012.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -1075,7 +1075,7 @@ Partial Public Class TALRORA13画
         End If
 
         J5013.Text = StrConv(J5013.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J5013.Text) Then
+        If Not Decimal.TryParse(J5013.Text, Nothing) Then
             J5013.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -1086,7 +1086,7 @@ Partial Public Class TALRORA13画
         End If
 
         J5021.Text = StrConv(J5021.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J5021.Text) Then
+        If Not Decimal.TryParse(J5021.Text, Nothing) Then
             J5021.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -1097,7 +1097,7 @@ Partial Public Class TALRORA13画
         End If
 
         J5022.Text = StrConv(J5022.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J5022.Text) Then
+        If Not Decimal.TryParse(J5022.Text, Nothing) Then
             J5022.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -1108,7 +1108,7 @@ Partial Public Class TALRORA13画
         End If
 
         J5023.Text = StrConv(J5023.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J5023.Text) Then
+        If Not Decimal.TryParse(J5023.Text, Nothing) Then
             J5023.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -1119,7 +1119,7 @@ Partial Public Class TALRORA13画
         End If
 
         J5031.Text = StrConv(J5031.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J5031.Text) Then
+        If Not Decimal.TryParse(J5031.Text, Nothing) Then
             J5031.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -1130,7 +1130,7 @@ Partial Public Class TALRORA13画
         End If
 
         J5032.Text = StrConv(J5032.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J5032.Text) Then
+        If Not Decimal.TryParse(J5032.Text, Nothing) Then
             J5032.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -1141,7 +1141,7 @@ Partial Public Class TALRORA13画
         End If
 
         J5033.Text = StrConv(J5033.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J5033.Text) Then
+        If Not Decimal.TryParse(J5033.Text, Nothing) Then
             J5033.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -1152,7 +1152,7 @@ Partial Public Class TALRORA13画
         End If
 
         J5051.Text = StrConv(J5051.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J5051.Text) Then
+        If Not Decimal.TryParse(J5051.Text, Nothing) Then
             J5051.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -1163,7 +1163,7 @@ Partial Public Class TALRORA13画
         End If
 
         J5052.Text = StrConv(J5052.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J5052.Text) Then
+        If Not Decimal.TryParse(J5052.Text, Nothing) Then
             J5052.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -1174,7 +1174,7 @@ Partial Public Class TALRORA13画
         End If
 
         J5053.Text = StrConv(J5053.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J5053.Text) Then
+        If Not Decimal.TryParse(J5053.Text, Nothing) Then
             J5053.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -1185,7 +1185,7 @@ Partial Public Class TALRORA13画
         End If
 
         J5061.Text = StrConv(J5061.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J5061.Text) Then
+        If Not Decimal.TryParse(J5061.Text, Nothing) Then
             J5061.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -1196,7 +1196,7 @@ Partial Public Class TALRORA13画
         End If
 
         J5062.Text = StrConv(J5062.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J5062.Text) Then
+        If Not Decimal.TryParse(J5062.Text, Nothing) Then
             J5062.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -1207,7 +1207,7 @@ Partial Public Class TALRORA13画
         End If
 
         J5063.Text = StrConv(J5063.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J5063.Text) Then
+        If Not Decimal.TryParse(J5063.Text, Nothing) Then
             J5063.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -1218,7 +1218,7 @@ Partial Public Class TALRORA13画
         End If
 
         J5071.Text = StrConv(J5071.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J5071.Text) Then
+        If Not Decimal.TryParse(J5071.Text, Nothing) Then
             J5071.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -1229,7 +1229,7 @@ Partial Public Class TALRORA13画
         End If
 
         J5072.Text = StrConv(J5072.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J5072.Text) Then
+        If Not Decimal.TryParse(J5072.Text, Nothing) Then
             J5072.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -1240,7 +1240,7 @@ Partial Public Class TALRORA13画
         End If
 
         J5073.Text = StrConv(J5073.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J5073.Text) Then
+        If Not Decimal.TryParse(J5073.Text, Nothing) Then
             J5073.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -1252,7 +1252,7 @@ Partial Public Class TALRORA13画
 
         ' J4 fields run last. A bad box here gets focus only when the other 108 fields all passed.
         J4011.Text = StrConv(J4011.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4011.Text) Then
+        If Not Decimal.TryParse(J4011.Text, Nothing) Then
             J4011.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -1263,7 +1263,7 @@ Partial Public Class TALRORA13画
         End If
 
         J4012.Text = StrConv(J4012.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4012.Text) Then
+        If Not Decimal.TryParse(J4012.Text, Nothing) Then
             J4012.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -1274,7 +1274,7 @@ Partial Public Class TALRORA13画
         End If
 
         J4013.Text = StrConv(J4013.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4013.Text) Then
+        If Not Decimal.TryParse(J4013.Text, Nothing) Then
             J4013.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -1285,7 +1285,7 @@ Partial Public Class TALRORA13画
         End If
 
         J4021.Text = StrConv(J4021.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4021.Text) Then
+        If Not Decimal.TryParse(J4021.Text, Nothing) Then
             J4021.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -1296,7 +1296,7 @@ Partial Public Class TALRORA13画
         End If
 
         J4022.Text = StrConv(J4022.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4022.Text) Then
+        If Not Decimal.TryParse(J4022.Text, Nothing) Then
             J4022.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -1307,7 +1307,7 @@ Partial Public Class TALRORA13画
         End If
 
         J4023.Text = StrConv(J4023.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4023.Text) Then
+        If Not Decimal.TryParse(J4023.Text, Nothing) Then
             J4023.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -1318,7 +1318,7 @@ Partial Public Class TALRORA13画
         End If
 
         J4031.Text = StrConv(J4031.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4031.Text) Then
+        If Not Decimal.TryParse(J4031.Text, Nothing) Then
             J4031.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -1329,7 +1329,7 @@ Partial Public Class TALRORA13画
         End If
 
         J4032.Text = StrConv(J4032.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4032.Text) Then
+        If Not Decimal.TryParse(J4032.Text, Nothing) Then
             J4032.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -1340,7 +1340,7 @@ Partial Public Class TALRORA13画
         End If
 
         J4033.Text = StrConv(J4033.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4033.Text) Then
+        If Not Decimal.TryParse(J4033.Text, Nothing) Then
             J4033.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -1351,7 +1351,7 @@ Partial Public Class TALRORA13画
         End If
 
         J4051.Text = StrConv(J4051.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4051.Text) Then
+        If Not Decimal.TryParse(J4051.Text, Nothing) Then
             J4051.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -1362,7 +1362,7 @@ Partial Public Class TALRORA13画
         End If
 
         J4052.Text = StrConv(J4052.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4052.Text) Then
+        If Not Decimal.TryParse(J4052.Text, Nothing) Then
             J4052.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -1373,7 +1373,7 @@ Partial Public Class TALRORA13画
         End If
 
         J4053.Text = StrConv(J4053.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4053.Text) Then
+        If Not Decimal.TryParse(J4053.Text, Nothing) Then
             J4053.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -1384,7 +1384,7 @@ Partial Public Class TALRORA13画
         End If
 
         J4061.Text = StrConv(J4061.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4061.Text) Then
+        If Not Decimal.TryParse(J4061.Text, Nothing) Then
             J4061.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -1395,7 +1395,7 @@ Partial Public Class TALRORA13画
         End If
 
         J4062.Text = StrConv(J4062.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4062.Text) Then
+        If Not Decimal.TryParse(J4062.Text, Nothing) Then
             J4062.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -1406,7 +1406,7 @@ Partial Public Class TALRORA13画
         End If
 
         J4063.Text = StrConv(J4063.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4063.Text) Then
+        If Not Decimal.TryParse(J4063.Text, Nothing) Then
             J4063.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -1417,7 +1417,7 @@ Partial Public Class TALRORA13画
         End If
 
         J4071.Text = StrConv(J4071.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4071.Text) Then
+        If Not Decimal.TryParse(J4071.Text, Nothing) Then
             J4071.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -1428,7 +1428,7 @@ Partial Public Class TALRORA13画
         End If
 
         J4072.Text = StrConv(J4072.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4072.Text) Then
+        If Not Decimal.TryParse(J4072.Text, Nothing) Then
             J4072.Text = 0
             If _errFlg = False Then
                 _errFlg = True
@@ -1439,7 +1439,7 @@ Partial Public Class TALRORA13画
         End If
 
         J4073.Text = StrConv(J4073.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4073.Text) Then
+        If Not Decimal.TryParse(J4073.Text, Nothing) Then
             J4073.Text = 0
             If _errFlg = False Then
                 ' Setting the flag here still leaves focus on any earlier failing box. This block

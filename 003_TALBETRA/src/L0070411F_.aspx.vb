@@ -30,7 +30,7 @@ Partial Public Class J070411F画
         J001101.Text = StrConv(J001101.Text, VbStrConv.Narrow, 0)
         ' A blank field is not numeric, so an empty entry counts as invalid and is reset to 0
         ' like any other bad input.
-        If IsNumeric(J001101.Text) = True Then
+        If Decimal.TryParse(J001101.Text, Nothing) = True Then
             ' Formats with the current culture's group separator, no decimal places and at
             ' least one digit. For example, 1234567 becomes "1,234,567", -1500 becomes
             ' "-1,500", 0 stays "0", and 1234.6 shows as "1,235". Decimal.Parse accepts group
@@ -53,7 +53,7 @@ Partial Public Class J070411F画
         End If
 
         J001201.Text = StrConv(J001201.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001201.Text) = True Then
+        If Decimal.TryParse(J001201.Text, Nothing) = True Then
             J001201.Text = String.Format("{0:###,###,###,##0}", CDec(J001201.Text))
         Else
             J001201.Text = 0
@@ -64,7 +64,7 @@ Partial Public Class J070411F画
         End If
 
         J001401.Text = StrConv(J001401.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001401.Text) = True Then
+        If Decimal.TryParse(J001401.Text, Nothing) = True Then
             J001401.Text = String.Format("{0:###,###,###,##0}", CDec(J001401.Text))
         Else
             J001401.Text = 0
@@ -75,7 +75,7 @@ Partial Public Class J070411F画
         End If
 
         J001501.Text = StrConv(J001501.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001501.Text) = True Then
+        If Decimal.TryParse(J001501.Text, Nothing) = True Then
             J001501.Text = String.Format("{0:###,###,###,##0}", CDec(J001501.Text))
         Else
             J001501.Text = 0
@@ -86,7 +86,7 @@ Partial Public Class J070411F画
         End If
 
         J001601.Text = StrConv(J001601.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001601.Text) = True Then
+        If Decimal.TryParse(J001601.Text, Nothing) = True Then
             J001601.Text = String.Format("{0:###,###,###,##0}", CDec(J001601.Text))
         Else
             J001601.Text = 0
@@ -100,7 +100,7 @@ Partial Public Class J070411F画
         ' block keeps the same sequence: narrow, test, then either format or reset to 0 and
         ' record the first failure.
         J001102.Text = StrConv(J001102.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001102.Text) = True Then
+        If Decimal.TryParse(J001102.Text, Nothing) = True Then
             J001102.Text = String.Format("{0:###,###,###,##0}", CDec(J001102.Text))
         Else
             J001102.Text = 0
@@ -111,7 +111,7 @@ Partial Public Class J070411F画
         End If
 
         J001202.Text = StrConv(J001202.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001202.Text) = True Then
+        If Decimal.TryParse(J001202.Text, Nothing) = True Then
             J001202.Text = String.Format("{0:###,###,###,##0}", CDec(J001202.Text))
         Else
             J001202.Text = 0
@@ -122,7 +122,7 @@ Partial Public Class J070411F画
         End If
 
         J001402.Text = StrConv(J001402.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001402.Text) = True Then
+        If Decimal.TryParse(J001402.Text, Nothing) = True Then
             J001402.Text = String.Format("{0:###,###,###,##0}", CDec(J001402.Text))
         Else
             J001402.Text = 0
@@ -133,7 +133,7 @@ Partial Public Class J070411F画
         End If
 
         J001502.Text = StrConv(J001502.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001502.Text) = True Then
+        If Decimal.TryParse(J001502.Text, Nothing) = True Then
             J001502.Text = String.Format("{0:###,###,###,##0}", CDec(J001502.Text))
         Else
             J001502.Text = 0
@@ -144,7 +144,7 @@ Partial Public Class J070411F画
         End If
 
         J001602.Text = StrConv(J001602.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001602.Text) = True Then
+        If Decimal.TryParse(J001602.Text, Nothing) = True Then
             J001602.Text = String.Format("{0:###,###,###,##0}", CDec(J001602.Text))
         Else
             J001602.Text = 0
@@ -155,7 +155,7 @@ Partial Public Class J070411F画
         End If
 
         J001103.Text = StrConv(J001103.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001103.Text) = True Then
+        If Decimal.TryParse(J001103.Text, Nothing) = True Then
             J001103.Text = String.Format("{0:###,###,###,##0}", CDec(J001103.Text))
         Else
             J001103.Text = 0
@@ -166,7 +166,7 @@ Partial Public Class J070411F画
         End If
 
         J001203.Text = StrConv(J001203.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001203.Text) = True Then
+        If Decimal.TryParse(J001203.Text, Nothing) = True Then
             J001203.Text = String.Format("{0:###,###,###,##0}", CDec(J001203.Text))
         Else
             J001203.Text = 0
@@ -177,7 +177,7 @@ Partial Public Class J070411F画
         End If
 
         J001403.Text = StrConv(J001403.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001403.Text) = True Then
+        If Decimal.TryParse(J001403.Text, Nothing) = True Then
             J001403.Text = String.Format("{0:###,###,###,##0}", CDec(J001403.Text))
         Else
             J001403.Text = 0
@@ -188,7 +188,7 @@ Partial Public Class J070411F画
         End If
 
         J001503.Text = StrConv(J001503.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001503.Text) = True Then
+        If Decimal.TryParse(J001503.Text, Nothing) = True Then
             J001503.Text = String.Format("{0:###,###,###,##0}", CDec(J001503.Text))
         Else
             J001503.Text = 0
@@ -199,7 +199,7 @@ Partial Public Class J070411F画
         End If
 
         J001603.Text = StrConv(J001603.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001603.Text) = True Then
+        If Decimal.TryParse(J001603.Text, Nothing) = True Then
             J001603.Text = String.Format("{0:###,###,###,##0}", CDec(J001603.Text))
         Else
             J001603.Text = 0
@@ -210,7 +210,7 @@ Partial Public Class J070411F画
         End If
 
         J001104.Text = StrConv(J001104.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001104.Text) = True Then
+        If Decimal.TryParse(J001104.Text, Nothing) = True Then
             J001104.Text = String.Format("{0:###,###,###,##0}", CDec(J001104.Text))
         Else
             J001104.Text = 0
@@ -221,7 +221,7 @@ Partial Public Class J070411F画
         End If
 
         J001204.Text = StrConv(J001204.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001204.Text) = True Then
+        If Decimal.TryParse(J001204.Text, Nothing) = True Then
             J001204.Text = String.Format("{0:###,###,###,##0}", CDec(J001204.Text))
         Else
             J001204.Text = 0
@@ -232,7 +232,7 @@ Partial Public Class J070411F画
         End If
 
         J001404.Text = StrConv(J001404.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001404.Text) = True Then
+        If Decimal.TryParse(J001404.Text, Nothing) = True Then
             J001404.Text = String.Format("{0:###,###,###,##0}", CDec(J001404.Text))
         Else
             J001404.Text = 0
@@ -243,7 +243,7 @@ Partial Public Class J070411F画
         End If
 
         J001504.Text = StrConv(J001504.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001504.Text) = True Then
+        If Decimal.TryParse(J001504.Text, Nothing) = True Then
             J001504.Text = String.Format("{0:###,###,###,##0}", CDec(J001504.Text))
         Else
             J001504.Text = 0
@@ -254,7 +254,7 @@ Partial Public Class J070411F画
         End If
 
         J001604.Text = StrConv(J001604.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001604.Text) = True Then
+        If Decimal.TryParse(J001604.Text, Nothing) = True Then
             J001604.Text = String.Format("{0:###,###,###,##0}", CDec(J001604.Text))
         Else
             J001604.Text = 0
@@ -265,7 +265,7 @@ Partial Public Class J070411F画
         End If
 
         J001105.Text = StrConv(J001105.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001105.Text) = True Then
+        If Decimal.TryParse(J001105.Text, Nothing) = True Then
             J001105.Text = String.Format("{0:###,###,###,##0}", CDec(J001105.Text))
         Else
             J001105.Text = 0
@@ -276,7 +276,7 @@ Partial Public Class J070411F画
         End If
 
         J001205.Text = StrConv(J001205.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001205.Text) = True Then
+        If Decimal.TryParse(J001205.Text, Nothing) = True Then
             J001205.Text = String.Format("{0:###,###,###,##0}", CDec(J001205.Text))
         Else
             J001205.Text = 0
@@ -287,7 +287,7 @@ Partial Public Class J070411F画
         End If
 
         J001405.Text = StrConv(J001405.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001405.Text) = True Then
+        If Decimal.TryParse(J001405.Text, Nothing) = True Then
             J001405.Text = String.Format("{0:###,###,###,##0}", CDec(J001405.Text))
         Else
             J001405.Text = 0
@@ -298,7 +298,7 @@ Partial Public Class J070411F画
         End If
 
         J001505.Text = StrConv(J001505.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001505.Text) = True Then
+        If Decimal.TryParse(J001505.Text, Nothing) = True Then
             J001505.Text = String.Format("{0:###,###,###,##0}", CDec(J001505.Text))
         Else
             J001505.Text = 0
@@ -309,7 +309,7 @@ Partial Public Class J070411F画
         End If
 
         J001605.Text = StrConv(J001605.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001605.Text) = True Then
+        If Decimal.TryParse(J001605.Text, Nothing) = True Then
             J001605.Text = String.Format("{0:###,###,###,##0}", CDec(J001605.Text))
         Else
             J001605.Text = 0
@@ -320,7 +320,7 @@ Partial Public Class J070411F画
         End If
 
         J001106.Text = StrConv(J001106.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001106.Text) = True Then
+        If Decimal.TryParse(J001106.Text, Nothing) = True Then
             J001106.Text = String.Format("{0:###,###,###,##0}", CDec(J001106.Text))
         Else
             J001106.Text = 0
@@ -331,7 +331,7 @@ Partial Public Class J070411F画
         End If
 
         J001206.Text = StrConv(J001206.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001206.Text) = True Then
+        If Decimal.TryParse(J001206.Text, Nothing) = True Then
             J001206.Text = String.Format("{0:###,###,###,##0}", CDec(J001206.Text))
         Else
             J001206.Text = 0
@@ -342,7 +342,7 @@ Partial Public Class J070411F画
         End If
 
         J001406.Text = StrConv(J001406.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001406.Text) = True Then
+        If Decimal.TryParse(J001406.Text, Nothing) = True Then
             J001406.Text = String.Format("{0:###,###,###,##0}", CDec(J001406.Text))
         Else
             J001406.Text = 0
@@ -353,7 +353,7 @@ Partial Public Class J070411F画
         End If
 
         J001506.Text = StrConv(J001506.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001506.Text) = True Then
+        If Decimal.TryParse(J001506.Text, Nothing) = True Then
             J001506.Text = String.Format("{0:###,###,###,##0}", CDec(J001506.Text))
         Else
             J001506.Text = 0
@@ -364,7 +364,7 @@ Partial Public Class J070411F画
         End If
 
         J001606.Text = StrConv(J001606.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001606.Text) = True Then
+        If Decimal.TryParse(J001606.Text, Nothing) = True Then
             J001606.Text = String.Format("{0:###,###,###,##0}", CDec(J001606.Text))
         Else
             J001606.Text = 0
@@ -375,7 +375,7 @@ Partial Public Class J070411F画
         End If
 
         J001107.Text = StrConv(J001107.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001107.Text) = True Then
+        If Decimal.TryParse(J001107.Text, Nothing) = True Then
             J001107.Text = String.Format("{0:###,###,###,##0}", CDec(J001107.Text))
         Else
             J001107.Text = 0
@@ -386,7 +386,7 @@ Partial Public Class J070411F画
         End If
 
         J001207.Text = StrConv(J001207.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001207.Text) = True Then
+        If Decimal.TryParse(J001207.Text, Nothing) = True Then
             J001207.Text = String.Format("{0:###,###,###,##0}", CDec(J001207.Text))
         Else
             J001207.Text = 0
@@ -397,7 +397,7 @@ Partial Public Class J070411F画
         End If
 
         J001407.Text = StrConv(J001407.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001407.Text) = True Then
+        If Decimal.TryParse(J001407.Text, Nothing) = True Then
             J001407.Text = String.Format("{0:###,###,###,##0}", CDec(J001407.Text))
         Else
             J001407.Text = 0
@@ -408,7 +408,7 @@ Partial Public Class J070411F画
         End If
 
         J001507.Text = StrConv(J001507.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001507.Text) = True Then
+        If Decimal.TryParse(J001507.Text, Nothing) = True Then
             J001507.Text = String.Format("{0:###,###,###,##0}", CDec(J001507.Text))
         Else
             J001507.Text = 0
@@ -419,7 +419,7 @@ Partial Public Class J070411F画
         End If
 
         J001607.Text = StrConv(J001607.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001607.Text) = True Then
+        If Decimal.TryParse(J001607.Text, Nothing) = True Then
             J001607.Text = String.Format("{0:###,###,###,##0}", CDec(J001607.Text))
         Else
             J001607.Text = 0
@@ -430,7 +430,7 @@ Partial Public Class J070411F画
         End If
 
         J001108.Text = StrConv(J001108.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001108.Text) = True Then
+        If Decimal.TryParse(J001108.Text, Nothing) = True Then
             J001108.Text = String.Format("{0:###,###,###,##0}", CDec(J001108.Text))
         Else
             J001108.Text = 0
@@ -441,7 +441,7 @@ Partial Public Class J070411F画
         End If
 
         J001208.Text = StrConv(J001208.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001208.Text) = True Then
+        If Decimal.TryParse(J001208.Text, Nothing) = True Then
             J001208.Text = String.Format("{0:###,###,###,##0}", CDec(J001208.Text))
         Else
             J001208.Text = 0
@@ -452,7 +452,7 @@ Partial Public Class J070411F画
         End If
 
         J001408.Text = StrConv(J001408.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001408.Text) = True Then
+        If Decimal.TryParse(J001408.Text, Nothing) = True Then
             J001408.Text = String.Format("{0:###,###,###,##0}", CDec(J001408.Text))
         Else
             J001408.Text = 0
@@ -463,7 +463,7 @@ Partial Public Class J070411F画
         End If
 
         J001508.Text = StrConv(J001508.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001508.Text) = True Then
+        If Decimal.TryParse(J001508.Text, Nothing) = True Then
             J001508.Text = String.Format("{0:###,###,###,##0}", CDec(J001508.Text))
         Else
             J001508.Text = 0
@@ -474,7 +474,7 @@ Partial Public Class J070411F画
         End If
 
         J001608.Text = StrConv(J001608.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001608.Text) = True Then
+        If Decimal.TryParse(J001608.Text, Nothing) = True Then
             J001608.Text = String.Format("{0:###,###,###,##0}", CDec(J001608.Text))
         Else
             J001608.Text = 0
@@ -485,7 +485,7 @@ Partial Public Class J070411F画
         End If
 
         J001109.Text = StrConv(J001109.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001109.Text) = True Then
+        If Decimal.TryParse(J001109.Text, Nothing) = True Then
             J001109.Text = String.Format("{0:###,###,###,##0}", CDec(J001109.Text))
         Else
             J001109.Text = 0
@@ -496,7 +496,7 @@ Partial Public Class J070411F画
         End If
 
         J001209.Text = StrConv(J001209.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001209.Text) = True Then
+        If Decimal.TryParse(J001209.Text, Nothing) = True Then
             J001209.Text = String.Format("{0:###,###,###,##0}", CDec(J001209.Text))
         Else
             J001209.Text = 0
@@ -507,7 +507,7 @@ Partial Public Class J070411F画
         End If
 
         J001409.Text = StrConv(J001409.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001409.Text) = True Then
+        If Decimal.TryParse(J001409.Text, Nothing) = True Then
             J001409.Text = String.Format("{0:###,###,###,##0}", CDec(J001409.Text))
         Else
             J001409.Text = 0
@@ -518,7 +518,7 @@ Partial Public Class J070411F画
         End If
 
         J001509.Text = StrConv(J001509.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001509.Text) = True Then
+        If Decimal.TryParse(J001509.Text, Nothing) = True Then
             J001509.Text = String.Format("{0:###,###,###,##0}", CDec(J001509.Text))
         Else
             J001509.Text = 0
@@ -529,7 +529,7 @@ Partial Public Class J070411F画
         End If
 
         J001609.Text = StrConv(J001609.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001609.Text) = True Then
+        If Decimal.TryParse(J001609.Text, Nothing) = True Then
             J001609.Text = String.Format("{0:###,###,###,##0}", CDec(J001609.Text))
         Else
             J001609.Text = 0
@@ -540,7 +540,7 @@ Partial Public Class J070411F画
         End If
 
         J001110.Text = StrConv(J001110.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001110.Text) = True Then
+        If Decimal.TryParse(J001110.Text, Nothing) = True Then
             J001110.Text = String.Format("{0:###,###,###,##0}", CDec(J001110.Text))
         Else
             J001110.Text = 0
@@ -551,7 +551,7 @@ Partial Public Class J070411F画
         End If
 
         J001210.Text = StrConv(J001210.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001210.Text) = True Then
+        If Decimal.TryParse(J001210.Text, Nothing) = True Then
             J001210.Text = String.Format("{0:###,###,###,##0}", CDec(J001210.Text))
         Else
             J001210.Text = 0
@@ -562,7 +562,7 @@ Partial Public Class J070411F画
         End If
 
         J001410.Text = StrConv(J001410.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001410.Text) = True Then
+        If Decimal.TryParse(J001410.Text, Nothing) = True Then
             J001410.Text = String.Format("{0:###,###,###,##0}", CDec(J001410.Text))
         Else
             J001410.Text = 0
@@ -573,7 +573,7 @@ Partial Public Class J070411F画
         End If
 
         J001510.Text = StrConv(J001510.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001510.Text) = True Then
+        If Decimal.TryParse(J001510.Text, Nothing) = True Then
             J001510.Text = String.Format("{0:###,###,###,##0}", CDec(J001510.Text))
         Else
             J001510.Text = 0
@@ -584,7 +584,7 @@ Partial Public Class J070411F画
         End If
 
         J001610.Text = StrConv(J001610.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001610.Text) = True Then
+        If Decimal.TryParse(J001610.Text, Nothing) = True Then
             J001610.Text = String.Format("{0:###,###,###,##0}", CDec(J001610.Text))
         Else
             J001610.Text = 0
@@ -595,7 +595,7 @@ Partial Public Class J070411F画
         End If
 
         J001111.Text = StrConv(J001111.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001111.Text) = True Then
+        If Decimal.TryParse(J001111.Text, Nothing) = True Then
             J001111.Text = String.Format("{0:###,###,###,##0}", CDec(J001111.Text))
         Else
             J001111.Text = 0
@@ -606,7 +606,7 @@ Partial Public Class J070411F画
         End If
 
         J001211.Text = StrConv(J001211.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001211.Text) = True Then
+        If Decimal.TryParse(J001211.Text, Nothing) = True Then
             J001211.Text = String.Format("{0:###,###,###,##0}", CDec(J001211.Text))
         Else
             J001211.Text = 0
@@ -617,7 +617,7 @@ Partial Public Class J070411F画
         End If
 
         J001411.Text = StrConv(J001411.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001411.Text) = True Then
+        If Decimal.TryParse(J001411.Text, Nothing) = True Then
             J001411.Text = String.Format("{0:###,###,###,##0}", CDec(J001411.Text))
         Else
             J001411.Text = 0
@@ -628,7 +628,7 @@ Partial Public Class J070411F画
         End If
 
         J001511.Text = StrConv(J001511.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001511.Text) = True Then
+        If Decimal.TryParse(J001511.Text, Nothing) = True Then
             J001511.Text = String.Format("{0:###,###,###,##0}", CDec(J001511.Text))
         Else
             J001511.Text = 0
@@ -639,7 +639,7 @@ Partial Public Class J070411F画
         End If
 
         J001611.Text = StrConv(J001611.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001611.Text) = True Then
+        If Decimal.TryParse(J001611.Text, Nothing) = True Then
             J001611.Text = String.Format("{0:###,###,###,##0}", CDec(J001611.Text))
         Else
             J001611.Text = 0
@@ -650,7 +650,7 @@ Partial Public Class J070411F画
         End If
 
         J001112.Text = StrConv(J001112.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001112.Text) = True Then
+        If Decimal.TryParse(J001112.Text, Nothing) = True Then
             J001112.Text = String.Format("{0:###,###,###,##0}", CDec(J001112.Text))
         Else
             J001112.Text = 0
@@ -661,7 +661,7 @@ Partial Public Class J070411F画
         End If
 
         J001212.Text = StrConv(J001212.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001212.Text) = True Then
+        If Decimal.TryParse(J001212.Text, Nothing) = True Then
             J001212.Text = String.Format("{0:###,###,###,##0}", CDec(J001212.Text))
         Else
             J001212.Text = 0
@@ -672,7 +672,7 @@ Partial Public Class J070411F画
         End If
 
         J001412.Text = StrConv(J001412.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001412.Text) = True Then
+        If Decimal.TryParse(J001412.Text, Nothing) = True Then
             J001412.Text = String.Format("{0:###,###,###,##0}", CDec(J001412.Text))
         Else
             J001412.Text = 0
@@ -683,7 +683,7 @@ Partial Public Class J070411F画
         End If
 
         J001512.Text = StrConv(J001512.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001512.Text) = True Then
+        If Decimal.TryParse(J001512.Text, Nothing) = True Then
             J001512.Text = String.Format("{0:###,###,###,##0}", CDec(J001512.Text))
         Else
             J001512.Text = 0
@@ -694,7 +694,7 @@ Partial Public Class J070411F画
         End If
 
         J001612.Text = StrConv(J001612.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001612.Text) = True Then
+        If Decimal.TryParse(J001612.Text, Nothing) = True Then
             J001612.Text = String.Format("{0:###,###,###,##0}", CDec(J001612.Text))
         Else
             J001612.Text = 0
@@ -705,7 +705,7 @@ Partial Public Class J070411F画
         End If
 
         J001113.Text = StrConv(J001113.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001113.Text) = True Then
+        If Decimal.TryParse(J001113.Text, Nothing) = True Then
             J001113.Text = String.Format("{0:###,###,###,##0}", CDec(J001113.Text))
         Else
             J001113.Text = 0
@@ -716,7 +716,7 @@ Partial Public Class J070411F画
         End If
 
         J001213.Text = StrConv(J001213.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001213.Text) = True Then
+        If Decimal.TryParse(J001213.Text, Nothing) = True Then
             J001213.Text = String.Format("{0:###,###,###,##0}", CDec(J001213.Text))
         Else
             J001213.Text = 0
@@ -727,7 +727,7 @@ Partial Public Class J070411F画
         End If
 
         J001413.Text = StrConv(J001413.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001413.Text) = True Then
+        If Decimal.TryParse(J001413.Text, Nothing) = True Then
             J001413.Text = String.Format("{0:###,###,###,##0}", CDec(J001413.Text))
         Else
             J001413.Text = 0
@@ -738,7 +738,7 @@ Partial Public Class J070411F画
         End If
 
         J001513.Text = StrConv(J001513.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001513.Text) = True Then
+        If Decimal.TryParse(J001513.Text, Nothing) = True Then
             J001513.Text = String.Format("{0:###,###,###,##0}", CDec(J001513.Text))
         Else
             J001513.Text = 0
@@ -749,7 +749,7 @@ Partial Public Class J070411F画
         End If
 
         J001613.Text = StrConv(J001613.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001613.Text) = True Then
+        If Decimal.TryParse(J001613.Text, Nothing) = True Then
             J001613.Text = String.Format("{0:###,###,###,##0}", CDec(J001613.Text))
         Else
             J001613.Text = 0
@@ -760,7 +760,7 @@ Partial Public Class J070411F画
         End If
 
         J001114.Text = StrConv(J001114.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001114.Text) = True Then
+        If Decimal.TryParse(J001114.Text, Nothing) = True Then
             J001114.Text = String.Format("{0:###,###,###,##0}", CDec(J001114.Text))
         Else
             J001114.Text = 0
@@ -771,7 +771,7 @@ Partial Public Class J070411F画
         End If
 
         J001214.Text = StrConv(J001214.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001214.Text) = True Then
+        If Decimal.TryParse(J001214.Text, Nothing) = True Then
             J001214.Text = String.Format("{0:###,###,###,##0}", CDec(J001214.Text))
         Else
             J001214.Text = 0
@@ -782,7 +782,7 @@ Partial Public Class J070411F画
         End If
 
         J001414.Text = StrConv(J001414.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001414.Text) = True Then
+        If Decimal.TryParse(J001414.Text, Nothing) = True Then
             J001414.Text = String.Format("{0:###,###,###,##0}", CDec(J001414.Text))
         Else
             J001414.Text = 0
@@ -793,7 +793,7 @@ Partial Public Class J070411F画
         End If
 
         J001514.Text = StrConv(J001514.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001514.Text) = True Then
+        If Decimal.TryParse(J001514.Text, Nothing) = True Then
             J001514.Text = String.Format("{0:###,###,###,##0}", CDec(J001514.Text))
         Else
             J001514.Text = 0
@@ -804,7 +804,7 @@ Partial Public Class J070411F画
         End If
 
         J001614.Text = StrConv(J001614.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001614.Text) = True Then
+        If Decimal.TryParse(J001614.Text, Nothing) = True Then
             J001614.Text = String.Format("{0:###,###,###,##0}", CDec(J001614.Text))
         Else
             J001614.Text = 0
@@ -815,7 +815,7 @@ Partial Public Class J070411F画
         End If
 
         J001115.Text = StrConv(J001115.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001115.Text) = True Then
+        If Decimal.TryParse(J001115.Text, Nothing) = True Then
             J001115.Text = String.Format("{0:###,###,###,##0}", CDec(J001115.Text))
         Else
             J001115.Text = 0
@@ -826,7 +826,7 @@ Partial Public Class J070411F画
         End If
 
         J001215.Text = StrConv(J001215.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001215.Text) = True Then
+        If Decimal.TryParse(J001215.Text, Nothing) = True Then
             J001215.Text = String.Format("{0:###,###,###,##0}", CDec(J001215.Text))
         Else
             J001215.Text = 0
@@ -837,7 +837,7 @@ Partial Public Class J070411F画
         End If
 
         J001415.Text = StrConv(J001415.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001415.Text) = True Then
+        If Decimal.TryParse(J001415.Text, Nothing) = True Then
             J001415.Text = String.Format("{0:###,###,###,##0}", CDec(J001415.Text))
         Else
             J001415.Text = 0
@@ -848,7 +848,7 @@ Partial Public Class J070411F画
         End If
 
         J001515.Text = StrConv(J001515.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001515.Text) = True Then
+        If Decimal.TryParse(J001515.Text, Nothing) = True Then
             J001515.Text = String.Format("{0:###,###,###,##0}", CDec(J001515.Text))
         Else
             J001515.Text = 0
@@ -859,7 +859,7 @@ Partial Public Class J070411F画
         End If
 
         J001615.Text = StrConv(J001615.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001615.Text) = True Then
+        If Decimal.TryParse(J001615.Text, Nothing) = True Then
             J001615.Text = String.Format("{0:###,###,###,##0}", CDec(J001615.Text))
         Else
             J001615.Text = 0
@@ -870,7 +870,7 @@ Partial Public Class J070411F画
         End If
 
         J001116.Text = StrConv(J001116.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001116.Text) = True Then
+        If Decimal.TryParse(J001116.Text, Nothing) = True Then
             J001116.Text = String.Format("{0:###,###,###,##0}", CDec(J001116.Text))
         Else
             J001116.Text = 0
@@ -881,7 +881,7 @@ Partial Public Class J070411F画
         End If
 
         J001216.Text = StrConv(J001216.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001216.Text) = True Then
+        If Decimal.TryParse(J001216.Text, Nothing) = True Then
             J001216.Text = String.Format("{0:###,###,###,##0}", CDec(J001216.Text))
         Else
             J001216.Text = 0
@@ -892,7 +892,7 @@ Partial Public Class J070411F画
         End If
 
         J001416.Text = StrConv(J001416.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001416.Text) = True Then
+        If Decimal.TryParse(J001416.Text, Nothing) = True Then
             J001416.Text = String.Format("{0:###,###,###,##0}", CDec(J001416.Text))
         Else
             J001416.Text = 0
@@ -903,7 +903,7 @@ Partial Public Class J070411F画
         End If
 
         J001516.Text = StrConv(J001516.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001516.Text) = True Then
+        If Decimal.TryParse(J001516.Text, Nothing) = True Then
             J001516.Text = String.Format("{0:###,###,###,##0}", CDec(J001516.Text))
         Else
             J001516.Text = 0
@@ -914,7 +914,7 @@ Partial Public Class J070411F画
         End If
 
         J001616.Text = StrConv(J001616.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001616.Text) = True Then
+        If Decimal.TryParse(J001616.Text, Nothing) = True Then
             J001616.Text = String.Format("{0:###,###,###,##0}", CDec(J001616.Text))
         Else
             J001616.Text = 0
@@ -925,7 +925,7 @@ Partial Public Class J070411F画
         End If
 
         J001117.Text = StrConv(J001117.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001117.Text) = True Then
+        If Decimal.TryParse(J001117.Text, Nothing) = True Then
             J001117.Text = String.Format("{0:###,###,###,##0}", CDec(J001117.Text))
         Else
             J001117.Text = 0
@@ -936,7 +936,7 @@ Partial Public Class J070411F画
         End If
 
         J001217.Text = StrConv(J001217.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001217.Text) = True Then
+        If Decimal.TryParse(J001217.Text, Nothing) = True Then
             J001217.Text = String.Format("{0:###,###,###,##0}", CDec(J001217.Text))
         Else
             J001217.Text = 0
@@ -947,7 +947,7 @@ Partial Public Class J070411F画
         End If
 
         J001417.Text = StrConv(J001417.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001417.Text) = True Then
+        If Decimal.TryParse(J001417.Text, Nothing) = True Then
             J001417.Text = String.Format("{0:###,###,###,##0}", CDec(J001417.Text))
         Else
             J001417.Text = 0
@@ -958,7 +958,7 @@ Partial Public Class J070411F画
         End If
 
         J001517.Text = StrConv(J001517.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001517.Text) = True Then
+        If Decimal.TryParse(J001517.Text, Nothing) = True Then
             J001517.Text = String.Format("{0:###,###,###,##0}", CDec(J001517.Text))
         Else
             J001517.Text = 0
@@ -969,7 +969,7 @@ Partial Public Class J070411F画
         End If
 
         J001617.Text = StrConv(J001617.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001617.Text) = True Then
+        If Decimal.TryParse(J001617.Text, Nothing) = True Then
             J001617.Text = String.Format("{0:###,###,###,##0}", CDec(J001617.Text))
         Else
             J001617.Text = 0
@@ -980,7 +980,7 @@ Partial Public Class J070411F画
         End If
 
         J001118.Text = StrConv(J001118.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001118.Text) = True Then
+        If Decimal.TryParse(J001118.Text, Nothing) = True Then
             J001118.Text = String.Format("{0:###,###,###,##0}", CDec(J001118.Text))
         Else
             J001118.Text = 0
@@ -991,7 +991,7 @@ Partial Public Class J070411F画
         End If
 
         J001218.Text = StrConv(J001218.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001218.Text) = True Then
+        If Decimal.TryParse(J001218.Text, Nothing) = True Then
             J001218.Text = String.Format("{0:###,###,###,##0}", CDec(J001218.Text))
         Else
             J001218.Text = 0
@@ -1002,7 +1002,7 @@ Partial Public Class J070411F画
         End If
 
         J001418.Text = StrConv(J001418.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001418.Text) = True Then
+        If Decimal.TryParse(J001418.Text, Nothing) = True Then
             J001418.Text = String.Format("{0:###,###,###,##0}", CDec(J001418.Text))
         Else
             J001418.Text = 0
@@ -1013,7 +1013,7 @@ Partial Public Class J070411F画
         End If
 
         J001518.Text = StrConv(J001518.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001518.Text) = True Then
+        If Decimal.TryParse(J001518.Text, Nothing) = True Then
             J001518.Text = String.Format("{0:###,###,###,##0}", CDec(J001518.Text))
         Else
             J001518.Text = 0
@@ -1024,7 +1024,7 @@ Partial Public Class J070411F画
         End If
 
         J001618.Text = StrConv(J001618.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001618.Text) = True Then
+        If Decimal.TryParse(J001618.Text, Nothing) = True Then
             J001618.Text = String.Format("{0:###,###,###,##0}", CDec(J001618.Text))
         Else
             J001618.Text = 0
@@ -1037,7 +1037,7 @@ Partial Public Class J070411F画
         ' From row 19 on, each row has only the 11, 12, 14 and 15 fields. No 16-series field
         ' is checked after J001618.
         J001119.Text = StrConv(J001119.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001119.Text) = True Then
+        If Decimal.TryParse(J001119.Text, Nothing) = True Then
             J001119.Text = String.Format("{0:###,###,###,##0}", CDec(J001119.Text))
         Else
             J001119.Text = 0
@@ -1048,7 +1048,7 @@ Partial Public Class J070411F画
         End If
 
         J001219.Text = StrConv(J001219.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001219.Text) = True Then
+        If Decimal.TryParse(J001219.Text, Nothing) = True Then
             J001219.Text = String.Format("{0:###,###,###,##0}", CDec(J001219.Text))
         Else
             J001219.Text = 0
@@ -1059,7 +1059,7 @@ Partial Public Class J070411F画
         End If
 
         J001419.Text = StrConv(J001419.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001419.Text) = True Then
+        If Decimal.TryParse(J001419.Text, Nothing) = True Then
             J001419.Text = String.Format("{0:###,###,###,##0}", CDec(J001419.Text))
         Else
             J001419.Text = 0
@@ -1070,7 +1070,7 @@ Partial Public Class J070411F画
         End If
 
         J001519.Text = StrConv(J001519.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001519.Text) = True Then
+        If Decimal.TryParse(J001519.Text, Nothing) = True Then
             J001519.Text = String.Format("{0:###,###,###,##0}", CDec(J001519.Text))
         Else
             J001519.Text = 0
@@ -1081,7 +1081,7 @@ Partial Public Class J070411F画
         End If
 
         J001120.Text = StrConv(J001120.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001120.Text) = True Then
+        If Decimal.TryParse(J001120.Text, Nothing) = True Then
             J001120.Text = String.Format("{0:###,###,###,##0}", CDec(J001120.Text))
         Else
             J001120.Text = 0
@@ -1092,7 +1092,7 @@ Partial Public Class J070411F画
         End If
 
         J001220.Text = StrConv(J001220.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001220.Text) = True Then
+        If Decimal.TryParse(J001220.Text, Nothing) = True Then
             J001220.Text = String.Format("{0:###,###,###,##0}", CDec(J001220.Text))
         Else
             J001220.Text = 0
@@ -1103,7 +1103,7 @@ Partial Public Class J070411F画
         End If
 
         J001420.Text = StrConv(J001420.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001420.Text) = True Then
+        If Decimal.TryParse(J001420.Text, Nothing) = True Then
             J001420.Text = String.Format("{0:###,###,###,##0}", CDec(J001420.Text))
         Else
             J001420.Text = 0
@@ -1114,7 +1114,7 @@ Partial Public Class J070411F画
         End If
 
         J001520.Text = StrConv(J001520.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001520.Text) = True Then
+        If Decimal.TryParse(J001520.Text, Nothing) = True Then
             J001520.Text = String.Format("{0:###,###,###,##0}", CDec(J001520.Text))
         Else
             J001520.Text = 0
@@ -1125,7 +1125,7 @@ Partial Public Class J070411F画
         End If
 
         J001121.Text = StrConv(J001121.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001121.Text) = True Then
+        If Decimal.TryParse(J001121.Text, Nothing) = True Then
             J001121.Text = String.Format("{0:###,###,###,##0}", CDec(J001121.Text))
         Else
             J001121.Text = 0
@@ -1136,7 +1136,7 @@ Partial Public Class J070411F画
         End If
 
         J001221.Text = StrConv(J001221.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001221.Text) = True Then
+        If Decimal.TryParse(J001221.Text, Nothing) = True Then
             J001221.Text = String.Format("{0:###,###,###,##0}", CDec(J001221.Text))
         Else
             J001221.Text = 0
@@ -1147,7 +1147,7 @@ Partial Public Class J070411F画
         End If
 
         J001421.Text = StrConv(J001421.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001421.Text) = True Then
+        If Decimal.TryParse(J001421.Text, Nothing) = True Then
             J001421.Text = String.Format("{0:###,###,###,##0}", CDec(J001421.Text))
         Else
             J001421.Text = 0
@@ -1158,7 +1158,7 @@ Partial Public Class J070411F画
         End If
 
         J001521.Text = StrConv(J001521.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001521.Text) = True Then
+        If Decimal.TryParse(J001521.Text, Nothing) = True Then
             J001521.Text = String.Format("{0:###,###,###,##0}", CDec(J001521.Text))
         Else
             J001521.Text = 0
@@ -1169,7 +1169,7 @@ Partial Public Class J070411F画
         End If
 
         J001122.Text = StrConv(J001122.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001122.Text) = True Then
+        If Decimal.TryParse(J001122.Text, Nothing) = True Then
             J001122.Text = String.Format("{0:###,###,###,##0}", CDec(J001122.Text))
         Else
             J001122.Text = 0
@@ -1180,7 +1180,7 @@ Partial Public Class J070411F画
         End If
 
         J001222.Text = StrConv(J001222.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001222.Text) = True Then
+        If Decimal.TryParse(J001222.Text, Nothing) = True Then
             J001222.Text = String.Format("{0:###,###,###,##0}", CDec(J001222.Text))
         Else
             J001222.Text = 0
@@ -1191,7 +1191,7 @@ Partial Public Class J070411F画
         End If
 
         J001422.Text = StrConv(J001422.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001422.Text) = True Then
+        If Decimal.TryParse(J001422.Text, Nothing) = True Then
             J001422.Text = String.Format("{0:###,###,###,##0}", CDec(J001422.Text))
         Else
             J001422.Text = 0
@@ -1202,7 +1202,7 @@ Partial Public Class J070411F画
         End If
 
         J001522.Text = StrConv(J001522.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001522.Text) = True Then
+        If Decimal.TryParse(J001522.Text, Nothing) = True Then
             J001522.Text = String.Format("{0:###,###,###,##0}", CDec(J001522.Text))
         Else
             J001522.Text = 0
@@ -1213,7 +1213,7 @@ Partial Public Class J070411F画
         End If
 
         J001123.Text = StrConv(J001123.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001123.Text) = True Then
+        If Decimal.TryParse(J001123.Text, Nothing) = True Then
             J001123.Text = String.Format("{0:###,###,###,##0}", CDec(J001123.Text))
         Else
             J001123.Text = 0
@@ -1224,7 +1224,7 @@ Partial Public Class J070411F画
         End If
 
         J001223.Text = StrConv(J001223.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001223.Text) = True Then
+        If Decimal.TryParse(J001223.Text, Nothing) = True Then
             J001223.Text = String.Format("{0:###,###,###,##0}", CDec(J001223.Text))
         Else
             J001223.Text = 0
@@ -1235,7 +1235,7 @@ Partial Public Class J070411F画
         End If
 
         J001423.Text = StrConv(J001423.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001423.Text) = True Then
+        If Decimal.TryParse(J001423.Text, Nothing) = True Then
             J001423.Text = String.Format("{0:###,###,###,##0}", CDec(J001423.Text))
         Else
             J001423.Text = 0
@@ -1246,7 +1246,7 @@ Partial Public Class J070411F画
         End If
 
         J001523.Text = StrConv(J001523.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001523.Text) = True Then
+        If Decimal.TryParse(J001523.Text, Nothing) = True Then
             J001523.Text = String.Format("{0:###,###,###,##0}", CDec(J001523.Text))
         Else
             J001523.Text = 0
@@ -1257,7 +1257,7 @@ Partial Public Class J070411F画
         End If
 
         J001124.Text = StrConv(J001124.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001124.Text) = True Then
+        If Decimal.TryParse(J001124.Text, Nothing) = True Then
             J001124.Text = String.Format("{0:###,###,###,##0}", CDec(J001124.Text))
         Else
             J001124.Text = 0
@@ -1268,7 +1268,7 @@ Partial Public Class J070411F画
         End If
 
         J001224.Text = StrConv(J001224.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001224.Text) = True Then
+        If Decimal.TryParse(J001224.Text, Nothing) = True Then
             J001224.Text = String.Format("{0:###,###,###,##0}", CDec(J001224.Text))
         Else
             J001224.Text = 0
@@ -1279,7 +1279,7 @@ Partial Public Class J070411F画
         End If
 
         J001424.Text = StrConv(J001424.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001424.Text) = True Then
+        If Decimal.TryParse(J001424.Text, Nothing) = True Then
             J001424.Text = String.Format("{0:###,###,###,##0}", CDec(J001424.Text))
         Else
             J001424.Text = 0
@@ -1290,7 +1290,7 @@ Partial Public Class J070411F画
         End If
 
         J001524.Text = StrConv(J001524.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001524.Text) = True Then
+        If Decimal.TryParse(J001524.Text, Nothing) = True Then
             J001524.Text = String.Format("{0:###,###,###,##0}", CDec(J001524.Text))
         Else
             J001524.Text = 0
@@ -1301,7 +1301,7 @@ Partial Public Class J070411F画
         End If
 
         J001125.Text = StrConv(J001125.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001125.Text) = True Then
+        If Decimal.TryParse(J001125.Text, Nothing) = True Then
             J001125.Text = String.Format("{0:###,###,###,##0}", CDec(J001125.Text))
         Else
             J001125.Text = 0
@@ -1312,7 +1312,7 @@ Partial Public Class J070411F画
         End If
 
         J001225.Text = StrConv(J001225.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001225.Text) = True Then
+        If Decimal.TryParse(J001225.Text, Nothing) = True Then
             J001225.Text = String.Format("{0:###,###,###,##0}", CDec(J001225.Text))
         Else
             J001225.Text = 0
@@ -1323,7 +1323,7 @@ Partial Public Class J070411F画
         End If
 
         J001425.Text = StrConv(J001425.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001425.Text) = True Then
+        If Decimal.TryParse(J001425.Text, Nothing) = True Then
             J001425.Text = String.Format("{0:###,###,###,##0}", CDec(J001425.Text))
         Else
             J001425.Text = 0
@@ -1334,7 +1334,7 @@ Partial Public Class J070411F画
         End If
 
         J001525.Text = StrConv(J001525.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001525.Text) = True Then
+        If Decimal.TryParse(J001525.Text, Nothing) = True Then
             J001525.Text = String.Format("{0:###,###,###,##0}", CDec(J001525.Text))
         Else
             J001525.Text = 0
@@ -1345,7 +1345,7 @@ Partial Public Class J070411F画
         End If
 
         J001126.Text = StrConv(J001126.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001126.Text) = True Then
+        If Decimal.TryParse(J001126.Text, Nothing) = True Then
             J001126.Text = String.Format("{0:###,###,###,##0}", CDec(J001126.Text))
         Else
             J001126.Text = 0
@@ -1356,7 +1356,7 @@ Partial Public Class J070411F画
         End If
 
         J001226.Text = StrConv(J001226.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001226.Text) = True Then
+        If Decimal.TryParse(J001226.Text, Nothing) = True Then
             J001226.Text = String.Format("{0:###,###,###,##0}", CDec(J001226.Text))
         Else
             J001226.Text = 0
@@ -1367,7 +1367,7 @@ Partial Public Class J070411F画
         End If
 
         J001426.Text = StrConv(J001426.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001426.Text) = True Then
+        If Decimal.TryParse(J001426.Text, Nothing) = True Then
             J001426.Text = String.Format("{0:###,###,###,##0}", CDec(J001426.Text))
         Else
             J001426.Text = 0
@@ -1378,7 +1378,7 @@ Partial Public Class J070411F画
         End If
 
         J001526.Text = StrConv(J001526.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001526.Text) = True Then
+        If Decimal.TryParse(J001526.Text, Nothing) = True Then
             J001526.Text = String.Format("{0:###,###,###,##0}", CDec(J001526.Text))
         Else
             J001526.Text = 0
@@ -1389,7 +1389,7 @@ Partial Public Class J070411F画
         End If
 
         J001127.Text = StrConv(J001127.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001127.Text) = True Then
+        If Decimal.TryParse(J001127.Text, Nothing) = True Then
             J001127.Text = String.Format("{0:###,###,###,##0}", CDec(J001127.Text))
         Else
             J001127.Text = 0
@@ -1400,7 +1400,7 @@ Partial Public Class J070411F画
         End If
 
         J001227.Text = StrConv(J001227.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001227.Text) = True Then
+        If Decimal.TryParse(J001227.Text, Nothing) = True Then
             J001227.Text = String.Format("{0:###,###,###,##0}", CDec(J001227.Text))
         Else
             J001227.Text = 0
@@ -1411,7 +1411,7 @@ Partial Public Class J070411F画
         End If
 
         J001427.Text = StrConv(J001427.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001427.Text) = True Then
+        If Decimal.TryParse(J001427.Text, Nothing) = True Then
             J001427.Text = String.Format("{0:###,###,###,##0}", CDec(J001427.Text))
         Else
             J001427.Text = 0
@@ -1422,7 +1422,7 @@ Partial Public Class J070411F画
         End If
 
         J001527.Text = StrConv(J001527.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001527.Text) = True Then
+        If Decimal.TryParse(J001527.Text, Nothing) = True Then
             J001527.Text = String.Format("{0:###,###,###,##0}", CDec(J001527.Text))
         Else
             J001527.Text = 0
@@ -1433,7 +1433,7 @@ Partial Public Class J070411F画
         End If
 
         J001128.Text = StrConv(J001128.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001128.Text) = True Then
+        If Decimal.TryParse(J001128.Text, Nothing) = True Then
             J001128.Text = String.Format("{0:###,###,###,##0}", CDec(J001128.Text))
         Else
             J001128.Text = 0
@@ -1444,7 +1444,7 @@ Partial Public Class J070411F画
         End If
 
         J001228.Text = StrConv(J001228.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001228.Text) = True Then
+        If Decimal.TryParse(J001228.Text, Nothing) = True Then
             J001228.Text = String.Format("{0:###,###,###,##0}", CDec(J001228.Text))
         Else
             J001228.Text = 0
@@ -1455,7 +1455,7 @@ Partial Public Class J070411F画
         End If
 
         J001428.Text = StrConv(J001428.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001428.Text) = True Then
+        If Decimal.TryParse(J001428.Text, Nothing) = True Then
             J001428.Text = String.Format("{0:###,###,###,##0}", CDec(J001428.Text))
         Else
             J001428.Text = 0
@@ -1466,7 +1466,7 @@ Partial Public Class J070411F画
         End If
 
         J001528.Text = StrConv(J001528.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001528.Text) = True Then
+        If Decimal.TryParse(J001528.Text, Nothing) = True Then
             J001528.Text = String.Format("{0:###,###,###,##0}", CDec(J001528.Text))
         Else
             J001528.Text = 0
@@ -1477,7 +1477,7 @@ Partial Public Class J070411F画
         End If
 
         J001129.Text = StrConv(J001129.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001129.Text) = True Then
+        If Decimal.TryParse(J001129.Text, Nothing) = True Then
             J001129.Text = String.Format("{0:###,###,###,##0}", CDec(J001129.Text))
         Else
             J001129.Text = 0
@@ -1488,7 +1488,7 @@ Partial Public Class J070411F画
         End If
 
         J001229.Text = StrConv(J001229.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001229.Text) = True Then
+        If Decimal.TryParse(J001229.Text, Nothing) = True Then
             J001229.Text = String.Format("{0:###,###,###,##0}", CDec(J001229.Text))
         Else
             J001229.Text = 0
@@ -1499,7 +1499,7 @@ Partial Public Class J070411F画
         End If
 
         J001429.Text = StrConv(J001429.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001429.Text) = True Then
+        If Decimal.TryParse(J001429.Text, Nothing) = True Then
             J001429.Text = String.Format("{0:###,###,###,##0}", CDec(J001429.Text))
         Else
             J001429.Text = 0
@@ -1510,7 +1510,7 @@ Partial Public Class J070411F画
         End If
 
         J001529.Text = StrConv(J001529.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001529.Text) = True Then
+        If Decimal.TryParse(J001529.Text, Nothing) = True Then
             J001529.Text = String.Format("{0:###,###,###,##0}", CDec(J001529.Text))
         Else
             J001529.Text = 0
@@ -1521,7 +1521,7 @@ Partial Public Class J070411F画
         End If
 
         J001130.Text = StrConv(J001130.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001130.Text) = True Then
+        If Decimal.TryParse(J001130.Text, Nothing) = True Then
             J001130.Text = String.Format("{0:###,###,###,##0}", CDec(J001130.Text))
         Else
             J001130.Text = 0
@@ -1532,7 +1532,7 @@ Partial Public Class J070411F画
         End If
 
         J001230.Text = StrConv(J001230.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001230.Text) = True Then
+        If Decimal.TryParse(J001230.Text, Nothing) = True Then
             J001230.Text = String.Format("{0:###,###,###,##0}", CDec(J001230.Text))
         Else
             J001230.Text = 0
@@ -1543,7 +1543,7 @@ Partial Public Class J070411F画
         End If
 
         J001430.Text = StrConv(J001430.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001430.Text) = True Then
+        If Decimal.TryParse(J001430.Text, Nothing) = True Then
             J001430.Text = String.Format("{0:###,###,###,##0}", CDec(J001430.Text))
         Else
             J001430.Text = 0
@@ -1554,7 +1554,7 @@ Partial Public Class J070411F画
         End If
 
         J001530.Text = StrConv(J001530.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001530.Text) = True Then
+        If Decimal.TryParse(J001530.Text, Nothing) = True Then
             J001530.Text = String.Format("{0:###,###,###,##0}", CDec(J001530.Text))
         Else
             J001530.Text = 0
@@ -1565,7 +1565,7 @@ Partial Public Class J070411F画
         End If
 
         J001131.Text = StrConv(J001131.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001131.Text) = True Then
+        If Decimal.TryParse(J001131.Text, Nothing) = True Then
             J001131.Text = String.Format("{0:###,###,###,##0}", CDec(J001131.Text))
         Else
             J001131.Text = 0
@@ -1576,7 +1576,7 @@ Partial Public Class J070411F画
         End If
 
         J001231.Text = StrConv(J001231.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001231.Text) = True Then
+        If Decimal.TryParse(J001231.Text, Nothing) = True Then
             J001231.Text = String.Format("{0:###,###,###,##0}", CDec(J001231.Text))
         Else
             J001231.Text = 0
@@ -1587,7 +1587,7 @@ Partial Public Class J070411F画
         End If
 
         J001431.Text = StrConv(J001431.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001431.Text) = True Then
+        If Decimal.TryParse(J001431.Text, Nothing) = True Then
             J001431.Text = String.Format("{0:###,###,###,##0}", CDec(J001431.Text))
         Else
             J001431.Text = 0
@@ -1598,7 +1598,7 @@ Partial Public Class J070411F画
         End If
 
         J001531.Text = StrConv(J001531.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001531.Text) = True Then
+        If Decimal.TryParse(J001531.Text, Nothing) = True Then
             J001531.Text = String.Format("{0:###,###,###,##0}", CDec(J001531.Text))
         Else
             J001531.Text = 0
@@ -1609,7 +1609,7 @@ Partial Public Class J070411F画
         End If
 
         J001132.Text = StrConv(J001132.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001132.Text) = True Then
+        If Decimal.TryParse(J001132.Text, Nothing) = True Then
             J001132.Text = String.Format("{0:###,###,###,##0}", CDec(J001132.Text))
         Else
             J001132.Text = 0
@@ -1620,7 +1620,7 @@ Partial Public Class J070411F画
         End If
 
         J001232.Text = StrConv(J001232.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001232.Text) = True Then
+        If Decimal.TryParse(J001232.Text, Nothing) = True Then
             J001232.Text = String.Format("{0:###,###,###,##0}", CDec(J001232.Text))
         Else
             J001232.Text = 0
@@ -1631,7 +1631,7 @@ Partial Public Class J070411F画
         End If
 
         J001432.Text = StrConv(J001432.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001432.Text) = True Then
+        If Decimal.TryParse(J001432.Text, Nothing) = True Then
             J001432.Text = String.Format("{0:###,###,###,##0}", CDec(J001432.Text))
         Else
             J001432.Text = 0
@@ -1642,7 +1642,7 @@ Partial Public Class J070411F画
         End If
 
         J001532.Text = StrConv(J001532.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001532.Text) = True Then
+        If Decimal.TryParse(J001532.Text, Nothing) = True Then
             J001532.Text = String.Format("{0:###,###,###,##0}", CDec(J001532.Text))
         Else
             J001532.Text = 0
@@ -1653,7 +1653,7 @@ Partial Public Class J070411F画
         End If
 
         J001133.Text = StrConv(J001133.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001133.Text) = True Then
+        If Decimal.TryParse(J001133.Text, Nothing) = True Then
             J001133.Text = String.Format("{0:###,###,###,##0}", CDec(J001133.Text))
         Else
             J001133.Text = 0
@@ -1664,7 +1664,7 @@ Partial Public Class J070411F画
         End If
 
         J001233.Text = StrConv(J001233.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001233.Text) = True Then
+        If Decimal.TryParse(J001233.Text, Nothing) = True Then
             J001233.Text = String.Format("{0:###,###,###,##0}", CDec(J001233.Text))
         Else
             J001233.Text = 0
@@ -1675,7 +1675,7 @@ Partial Public Class J070411F画
         End If
 
         J001433.Text = StrConv(J001433.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001433.Text) = True Then
+        If Decimal.TryParse(J001433.Text, Nothing) = True Then
             J001433.Text = String.Format("{0:###,###,###,##0}", CDec(J001433.Text))
         Else
             J001433.Text = 0
@@ -1686,7 +1686,7 @@ Partial Public Class J070411F画
         End If
 
         J001533.Text = StrConv(J001533.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001533.Text) = True Then
+        If Decimal.TryParse(J001533.Text, Nothing) = True Then
             J001533.Text = String.Format("{0:###,###,###,##0}", CDec(J001533.Text))
         Else
             J001533.Text = 0
@@ -1697,7 +1697,7 @@ Partial Public Class J070411F画
         End If
 
         J001134.Text = StrConv(J001134.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001134.Text) = True Then
+        If Decimal.TryParse(J001134.Text, Nothing) = True Then
             J001134.Text = String.Format("{0:###,###,###,##0}", CDec(J001134.Text))
         Else
             J001134.Text = 0
@@ -1708,7 +1708,7 @@ Partial Public Class J070411F画
         End If
 
         J001234.Text = StrConv(J001234.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001234.Text) = True Then
+        If Decimal.TryParse(J001234.Text, Nothing) = True Then
             J001234.Text = String.Format("{0:###,###,###,##0}", CDec(J001234.Text))
         Else
             J001234.Text = 0
@@ -1719,7 +1719,7 @@ Partial Public Class J070411F画
         End If
 
         J001434.Text = StrConv(J001434.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001434.Text) = True Then
+        If Decimal.TryParse(J001434.Text, Nothing) = True Then
             J001434.Text = String.Format("{0:###,###,###,##0}", CDec(J001434.Text))
         Else
             J001434.Text = 0
@@ -1730,7 +1730,7 @@ Partial Public Class J070411F画
         End If
 
         J001534.Text = StrConv(J001534.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001534.Text) = True Then
+        If Decimal.TryParse(J001534.Text, Nothing) = True Then
             J001534.Text = String.Format("{0:###,###,###,##0}", CDec(J001534.Text))
         Else
             J001534.Text = 0
@@ -1741,7 +1741,7 @@ Partial Public Class J070411F画
         End If
 
         J001135.Text = StrConv(J001135.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001135.Text) = True Then
+        If Decimal.TryParse(J001135.Text, Nothing) = True Then
             J001135.Text = String.Format("{0:###,###,###,##0}", CDec(J001135.Text))
         Else
             J001135.Text = 0
@@ -1752,7 +1752,7 @@ Partial Public Class J070411F画
         End If
 
         J001235.Text = StrConv(J001235.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001235.Text) = True Then
+        If Decimal.TryParse(J001235.Text, Nothing) = True Then
             J001235.Text = String.Format("{0:###,###,###,##0}", CDec(J001235.Text))
         Else
             J001235.Text = 0
@@ -1763,7 +1763,7 @@ Partial Public Class J070411F画
         End If
 
         J001435.Text = StrConv(J001435.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001435.Text) = True Then
+        If Decimal.TryParse(J001435.Text, Nothing) = True Then
             J001435.Text = String.Format("{0:###,###,###,##0}", CDec(J001435.Text))
         Else
             J001435.Text = 0
@@ -1774,7 +1774,7 @@ Partial Public Class J070411F画
         End If
 
         J001535.Text = StrConv(J001535.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001535.Text) = True Then
+        If Decimal.TryParse(J001535.Text, Nothing) = True Then
             J001535.Text = String.Format("{0:###,###,###,##0}", CDec(J001535.Text))
         Else
             J001535.Text = 0
@@ -1785,7 +1785,7 @@ Partial Public Class J070411F画
         End If
 
         J001136.Text = StrConv(J001136.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001136.Text) = True Then
+        If Decimal.TryParse(J001136.Text, Nothing) = True Then
             J001136.Text = String.Format("{0:###,###,###,##0}", CDec(J001136.Text))
         Else
             J001136.Text = 0
@@ -1796,7 +1796,7 @@ Partial Public Class J070411F画
         End If
 
         J001236.Text = StrConv(J001236.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001236.Text) = True Then
+        If Decimal.TryParse(J001236.Text, Nothing) = True Then
             J001236.Text = String.Format("{0:###,###,###,##0}", CDec(J001236.Text))
         Else
             J001236.Text = 0
@@ -1807,7 +1807,7 @@ Partial Public Class J070411F画
         End If
 
         J001436.Text = StrConv(J001436.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001436.Text) = True Then
+        If Decimal.TryParse(J001436.Text, Nothing) = True Then
             J001436.Text = String.Format("{0:###,###,###,##0}", CDec(J001436.Text))
         Else
             J001436.Text = 0
@@ -1818,7 +1818,7 @@ Partial Public Class J070411F画
         End If
 
         J001536.Text = StrConv(J001536.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J001536.Text) = True Then
+        If Decimal.TryParse(J001536.Text, Nothing) = True Then
             J001536.Text = String.Format("{0:###,###,###,##0}", CDec(J001536.Text))
         Else
             J001536.Text = 0

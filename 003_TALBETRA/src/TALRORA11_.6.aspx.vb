@@ -26,7 +26,7 @@ Partial Public Class TALRORA11画
         ' Blank or whitespace-only entries fail here, so an empty box is reset to "0" and counts
         ' as an error rather than being taken as zero. Text already formatted by an earlier pass,
         ' such as "1,234", passes again, so repeating the check leaves valid values unchanged.
-        If IsNumeric(J1011.Text) = False Then
+        If Decimal.TryParse(J1011.Text, Nothing) = False Then
             ' The Integer 0 is converted implicitly to the text "0". The format below also gives
             ' "0" for zero, so a rejected entry and a typed zero look the same in the box; only
             ' the message tells them apart.
@@ -52,7 +52,7 @@ Partial Public Class TALRORA11画
             J1011.Text = String.Format("{0:###,###,###,##0}", CDec(J1011.Text))
         End If
         J1012.Text = StrConv(J1012.Text, VbStrConv.Narrow)
-        If IsNumeric(J1012.Text) = False Then
+        If Decimal.TryParse(J1012.Text, Nothing) = False Then
             J1012.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -62,7 +62,7 @@ Partial Public Class TALRORA11画
             J1012.Text = String.Format("{0:###,###,###,##0}", CDec(J1012.Text))
         End If
         J1016.Text = StrConv(J1016.Text, VbStrConv.Narrow)
-        If IsNumeric(J1016.Text) = False Then
+        If Decimal.TryParse(J1016.Text, Nothing) = False Then
             J1016.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -72,7 +72,7 @@ Partial Public Class TALRORA11画
             J1016.Text = String.Format("{0:###,###,###,##0}", CDec(J1016.Text))
         End If
         J1021.Text = StrConv(J1021.Text, VbStrConv.Narrow)
-        If IsNumeric(J1021.Text) = False Then
+        If Decimal.TryParse(J1021.Text, Nothing) = False Then
             J1021.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -82,7 +82,7 @@ Partial Public Class TALRORA11画
             J1021.Text = String.Format("{0:###,###,###,##0}", CDec(J1021.Text))
         End If
         J1022.Text = StrConv(J1022.Text, VbStrConv.Narrow)
-        If IsNumeric(J1022.Text) = False Then
+        If Decimal.TryParse(J1022.Text, Nothing) = False Then
             J1022.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -92,7 +92,7 @@ Partial Public Class TALRORA11画
             J1022.Text = String.Format("{0:###,###,###,##0}", CDec(J1022.Text))
         End If
         J1026.Text = StrConv(J1026.Text, VbStrConv.Narrow)
-        If IsNumeric(J1026.Text) = False Then
+        If Decimal.TryParse(J1026.Text, Nothing) = False Then
             J1026.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -102,7 +102,7 @@ Partial Public Class TALRORA11画
             J1026.Text = String.Format("{0:###,###,###,##0}", CDec(J1026.Text))
         End If
         J1032.Text = StrConv(J1032.Text, VbStrConv.Narrow)
-        If IsNumeric(J1032.Text) = False Then
+        If Decimal.TryParse(J1032.Text, Nothing) = False Then
             J1032.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -112,7 +112,7 @@ Partial Public Class TALRORA11画
             J1032.Text = String.Format("{0:###,###,###,##0}", CDec(J1032.Text))
         End If
         J1036.Text = StrConv(J1036.Text, VbStrConv.Narrow)
-        If IsNumeric(J1036.Text) = False Then
+        If Decimal.TryParse(J1036.Text, Nothing) = False Then
             J1036.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -122,7 +122,7 @@ Partial Public Class TALRORA11画
             J1036.Text = String.Format("{0:###,###,###,##0}", CDec(J1036.Text))
         End If
         J1041.Text = StrConv(J1041.Text, VbStrConv.Narrow)
-        If IsNumeric(J1041.Text) = False Then
+        If Decimal.TryParse(J1041.Text, Nothing) = False Then
             J1041.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -132,7 +132,7 @@ Partial Public Class TALRORA11画
             J1041.Text = String.Format("{0:###,###,###,##0}", CDec(J1041.Text))
         End If
         J1042.Text = StrConv(J1042.Text, VbStrConv.Narrow)
-        If IsNumeric(J1042.Text) = False Then
+        If Decimal.TryParse(J1042.Text, Nothing) = False Then
             J1042.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -142,7 +142,7 @@ Partial Public Class TALRORA11画
             J1042.Text = String.Format("{0:###,###,###,##0}", CDec(J1042.Text))
         End If
         J1046.Text = StrConv(J1046.Text, VbStrConv.Narrow)
-        If IsNumeric(J1046.Text) = False Then
+        If Decimal.TryParse(J1046.Text, Nothing) = False Then
             J1046.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -154,7 +154,7 @@ Partial Public Class TALRORA11画
         ' After J1046 the J11xx boxes come next, and J1051 to J1086 only come after J1136. A
         ' failure in J1101 therefore takes focus ahead of a failure in J1051.
         J1101.Text = StrConv(J1101.Text, VbStrConv.Narrow)
-        If IsNumeric(J1101.Text) = False Then
+        If Decimal.TryParse(J1101.Text, Nothing) = False Then
             J1101.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -164,7 +164,7 @@ Partial Public Class TALRORA11画
             J1101.Text = String.Format("{0:###,###,###,##0}", CDec(J1101.Text))
         End If
         J1102.Text = StrConv(J1102.Text, VbStrConv.Narrow)
-        If IsNumeric(J1102.Text) = False Then
+        If Decimal.TryParse(J1102.Text, Nothing) = False Then
             J1102.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -174,7 +174,7 @@ Partial Public Class TALRORA11画
             J1102.Text = String.Format("{0:###,###,###,##0}", CDec(J1102.Text))
         End If
         J1106.Text = StrConv(J1106.Text, VbStrConv.Narrow)
-        If IsNumeric(J1106.Text) = False Then
+        If Decimal.TryParse(J1106.Text, Nothing) = False Then
             J1106.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -184,7 +184,7 @@ Partial Public Class TALRORA11画
             J1106.Text = String.Format("{0:###,###,###,##0}", CDec(J1106.Text))
         End If
         J1111.Text = StrConv(J1111.Text, VbStrConv.Narrow)
-        If IsNumeric(J1111.Text) = False Then
+        If Decimal.TryParse(J1111.Text, Nothing) = False Then
             J1111.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -194,7 +194,7 @@ Partial Public Class TALRORA11画
             J1111.Text = String.Format("{0:###,###,###,##0}", CDec(J1111.Text))
         End If
         J1112.Text = StrConv(J1112.Text, VbStrConv.Narrow)
-        If IsNumeric(J1112.Text) = False Then
+        If Decimal.TryParse(J1112.Text, Nothing) = False Then
             J1112.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -204,7 +204,7 @@ Partial Public Class TALRORA11画
             J1112.Text = String.Format("{0:###,###,###,##0}", CDec(J1112.Text))
         End If
         J1116.Text = StrConv(J1116.Text, VbStrConv.Narrow)
-        If IsNumeric(J1116.Text) = False Then
+        If Decimal.TryParse(J1116.Text, Nothing) = False Then
             J1116.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -214,7 +214,7 @@ Partial Public Class TALRORA11画
             J1116.Text = String.Format("{0:###,###,###,##0}", CDec(J1116.Text))
         End If
         J1121.Text = StrConv(J1121.Text, VbStrConv.Narrow)
-        If IsNumeric(J1121.Text) = False Then
+        If Decimal.TryParse(J1121.Text, Nothing) = False Then
             J1121.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -224,7 +224,7 @@ Partial Public Class TALRORA11画
             J1121.Text = String.Format("{0:###,###,###,##0}", CDec(J1121.Text))
         End If
         J1122.Text = StrConv(J1122.Text, VbStrConv.Narrow)
-        If IsNumeric(J1122.Text) = False Then
+        If Decimal.TryParse(J1122.Text, Nothing) = False Then
             J1122.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -234,7 +234,7 @@ Partial Public Class TALRORA11画
             J1122.Text = String.Format("{0:###,###,###,##0}", CDec(J1122.Text))
         End If
         J1126.Text = StrConv(J1126.Text, VbStrConv.Narrow)
-        If IsNumeric(J1126.Text) = False Then
+        If Decimal.TryParse(J1126.Text, Nothing) = False Then
             J1126.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -244,7 +244,7 @@ Partial Public Class TALRORA11画
             J1126.Text = String.Format("{0:###,###,###,##0}", CDec(J1126.Text))
         End If
         J1131.Text = StrConv(J1131.Text, VbStrConv.Narrow)
-        If IsNumeric(J1131.Text) = False Then
+        If Decimal.TryParse(J1131.Text, Nothing) = False Then
             J1131.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -254,7 +254,7 @@ Partial Public Class TALRORA11画
             J1131.Text = String.Format("{0:###,###,###,##0}", CDec(J1131.Text))
         End If
         J1132.Text = StrConv(J1132.Text, VbStrConv.Narrow)
-        If IsNumeric(J1132.Text) = False Then
+        If Decimal.TryParse(J1132.Text, Nothing) = False Then
             J1132.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -264,7 +264,7 @@ Partial Public Class TALRORA11画
             J1132.Text = String.Format("{0:###,###,###,##0}", CDec(J1132.Text))
         End If
         J1136.Text = StrConv(J1136.Text, VbStrConv.Narrow)
-        If IsNumeric(J1136.Text) = False Then
+        If Decimal.TryParse(J1136.Text, Nothing) = False Then
             J1136.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -274,7 +274,7 @@ Partial Public Class TALRORA11画
             J1136.Text = String.Format("{0:###,###,###,##0}", CDec(J1136.Text))
         End If
         J1051.Text = StrConv(J1051.Text, VbStrConv.Narrow)
-        If IsNumeric(J1051.Text) = False Then
+        If Decimal.TryParse(J1051.Text, Nothing) = False Then
             J1051.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -284,7 +284,7 @@ Partial Public Class TALRORA11画
             J1051.Text = String.Format("{0:###,###,###,##0}", CDec(J1051.Text))
         End If
         J1052.Text = StrConv(J1052.Text, VbStrConv.Narrow)
-        If IsNumeric(J1052.Text) = False Then
+        If Decimal.TryParse(J1052.Text, Nothing) = False Then
             J1052.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -294,7 +294,7 @@ Partial Public Class TALRORA11画
             J1052.Text = String.Format("{0:###,###,###,##0}", CDec(J1052.Text))
         End If
         J1056.Text = StrConv(J1056.Text, VbStrConv.Narrow)
-        If IsNumeric(J1056.Text) = False Then
+        If Decimal.TryParse(J1056.Text, Nothing) = False Then
             J1056.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -304,7 +304,7 @@ Partial Public Class TALRORA11画
             J1056.Text = String.Format("{0:###,###,###,##0}", CDec(J1056.Text))
         End If
         J1081.Text = StrConv(J1081.Text, VbStrConv.Narrow)
-        If IsNumeric(J1081.Text) = False Then
+        If Decimal.TryParse(J1081.Text, Nothing) = False Then
             J1081.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -314,7 +314,7 @@ Partial Public Class TALRORA11画
             J1081.Text = String.Format("{0:###,###,###,##0}", CDec(J1081.Text))
         End If
         J1082.Text = StrConv(J1082.Text, VbStrConv.Narrow)
-        If IsNumeric(J1082.Text) = False Then
+        If Decimal.TryParse(J1082.Text, Nothing) = False Then
             J1082.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -324,7 +324,7 @@ Partial Public Class TALRORA11画
             J1082.Text = String.Format("{0:###,###,###,##0}", CDec(J1082.Text))
         End If
         J1086.Text = StrConv(J1086.Text, VbStrConv.Narrow)
-        If IsNumeric(J1086.Text) = False Then
+        If Decimal.TryParse(J1086.Text, Nothing) = False Then
             J1086.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -337,7 +337,7 @@ Partial Public Class TALRORA11画
         ' fourteen boxes, ending in 11, 12, 16, 21, 22, 26, 32, 36, 61, 62, 66, 81, 82 and 86.
         ' Focus priority follows this sequence, not the numbers in the names.
         J6011.Text = StrConv(J6011.Text, VbStrConv.Narrow)
-        If IsNumeric(J6011.Text) = False Then
+        If Decimal.TryParse(J6011.Text, Nothing) = False Then
             J6011.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -347,7 +347,7 @@ Partial Public Class TALRORA11画
             J6011.Text = String.Format("{0:###,###,###,##0}", CDec(J6011.Text))
         End If
         J6012.Text = StrConv(J6012.Text, VbStrConv.Narrow)
-        If IsNumeric(J6012.Text) = False Then
+        If Decimal.TryParse(J6012.Text, Nothing) = False Then
             J6012.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -357,7 +357,7 @@ Partial Public Class TALRORA11画
             J6012.Text = String.Format("{0:###,###,###,##0}", CDec(J6012.Text))
         End If
         J6016.Text = StrConv(J6016.Text, VbStrConv.Narrow)
-        If IsNumeric(J6016.Text) = False Then
+        If Decimal.TryParse(J6016.Text, Nothing) = False Then
             J6016.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -367,7 +367,7 @@ Partial Public Class TALRORA11画
             J6016.Text = String.Format("{0:###,###,###,##0}", CDec(J6016.Text))
         End If
         J6021.Text = StrConv(J6021.Text, VbStrConv.Narrow)
-        If IsNumeric(J6021.Text) = False Then
+        If Decimal.TryParse(J6021.Text, Nothing) = False Then
             J6021.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -377,7 +377,7 @@ Partial Public Class TALRORA11画
             J6021.Text = String.Format("{0:###,###,###,##0}", CDec(J6021.Text))
         End If
         J6022.Text = StrConv(J6022.Text, VbStrConv.Narrow)
-        If IsNumeric(J6022.Text) = False Then
+        If Decimal.TryParse(J6022.Text, Nothing) = False Then
             J6022.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -387,7 +387,7 @@ Partial Public Class TALRORA11画
             J6022.Text = String.Format("{0:###,###,###,##0}", CDec(J6022.Text))
         End If
         J6026.Text = StrConv(J6026.Text, VbStrConv.Narrow)
-        If IsNumeric(J6026.Text) = False Then
+        If Decimal.TryParse(J6026.Text, Nothing) = False Then
             J6026.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -397,7 +397,7 @@ Partial Public Class TALRORA11画
             J6026.Text = String.Format("{0:###,###,###,##0}", CDec(J6026.Text))
         End If
         J6032.Text = StrConv(J6032.Text, VbStrConv.Narrow)
-        If IsNumeric(J6032.Text) = False Then
+        If Decimal.TryParse(J6032.Text, Nothing) = False Then
             J6032.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -407,7 +407,7 @@ Partial Public Class TALRORA11画
             J6032.Text = String.Format("{0:###,###,###,##0}", CDec(J6032.Text))
         End If
         J6036.Text = StrConv(J6036.Text, VbStrConv.Narrow)
-        If IsNumeric(J6036.Text) = False Then
+        If Decimal.TryParse(J6036.Text, Nothing) = False Then
             J6036.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -417,7 +417,7 @@ Partial Public Class TALRORA11画
             J6036.Text = String.Format("{0:###,###,###,##0}", CDec(J6036.Text))
         End If
         J6061.Text = StrConv(J6061.Text, VbStrConv.Narrow)
-        If IsNumeric(J6061.Text) = False Then
+        If Decimal.TryParse(J6061.Text, Nothing) = False Then
             J6061.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -427,7 +427,7 @@ Partial Public Class TALRORA11画
             J6061.Text = String.Format("{0:###,###,###,##0}", CDec(J6061.Text))
         End If
         J6062.Text = StrConv(J6062.Text, VbStrConv.Narrow)
-        If IsNumeric(J6062.Text) = False Then
+        If Decimal.TryParse(J6062.Text, Nothing) = False Then
             J6062.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -437,7 +437,7 @@ Partial Public Class TALRORA11画
             J6062.Text = String.Format("{0:###,###,###,##0}", CDec(J6062.Text))
         End If
         J6066.Text = StrConv(J6066.Text, VbStrConv.Narrow)
-        If IsNumeric(J6066.Text) = False Then
+        If Decimal.TryParse(J6066.Text, Nothing) = False Then
             J6066.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -447,7 +447,7 @@ Partial Public Class TALRORA11画
             J6066.Text = String.Format("{0:###,###,###,##0}", CDec(J6066.Text))
         End If
         J6081.Text = StrConv(J6081.Text, VbStrConv.Narrow)
-        If IsNumeric(J6081.Text) = False Then
+        If Decimal.TryParse(J6081.Text, Nothing) = False Then
             J6081.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -457,7 +457,7 @@ Partial Public Class TALRORA11画
             J6081.Text = String.Format("{0:###,###,###,##0}", CDec(J6081.Text))
         End If
         J6082.Text = StrConv(J6082.Text, VbStrConv.Narrow)
-        If IsNumeric(J6082.Text) = False Then
+        If Decimal.TryParse(J6082.Text, Nothing) = False Then
             J6082.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -467,7 +467,7 @@ Partial Public Class TALRORA11画
             J6082.Text = String.Format("{0:###,###,###,##0}", CDec(J6082.Text))
         End If
         J6086.Text = StrConv(J6086.Text, VbStrConv.Narrow)
-        If IsNumeric(J6086.Text) = False Then
+        If Decimal.TryParse(J6086.Text, Nothing) = False Then
             J6086.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -477,7 +477,7 @@ Partial Public Class TALRORA11画
             J6086.Text = String.Format("{0:###,###,###,##0}", CDec(J6086.Text))
         End If
         J2011.Text = StrConv(J2011.Text, VbStrConv.Narrow)
-        If IsNumeric(J2011.Text) = False Then
+        If Decimal.TryParse(J2011.Text, Nothing) = False Then
             J2011.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -487,7 +487,7 @@ Partial Public Class TALRORA11画
             J2011.Text = String.Format("{0:###,###,###,##0}", CDec(J2011.Text))
         End If
         J2012.Text = StrConv(J2012.Text, VbStrConv.Narrow)
-        If IsNumeric(J2012.Text) = False Then
+        If Decimal.TryParse(J2012.Text, Nothing) = False Then
             J2012.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -497,7 +497,7 @@ Partial Public Class TALRORA11画
             J2012.Text = String.Format("{0:###,###,###,##0}", CDec(J2012.Text))
         End If
         J2016.Text = StrConv(J2016.Text, VbStrConv.Narrow)
-        If IsNumeric(J2016.Text) = False Then
+        If Decimal.TryParse(J2016.Text, Nothing) = False Then
             J2016.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -507,7 +507,7 @@ Partial Public Class TALRORA11画
             J2016.Text = String.Format("{0:###,###,###,##0}", CDec(J2016.Text))
         End If
         J2021.Text = StrConv(J2021.Text, VbStrConv.Narrow)
-        If IsNumeric(J2021.Text) = False Then
+        If Decimal.TryParse(J2021.Text, Nothing) = False Then
             J2021.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -517,7 +517,7 @@ Partial Public Class TALRORA11画
             J2021.Text = String.Format("{0:###,###,###,##0}", CDec(J2021.Text))
         End If
         J2022.Text = StrConv(J2022.Text, VbStrConv.Narrow)
-        If IsNumeric(J2022.Text) = False Then
+        If Decimal.TryParse(J2022.Text, Nothing) = False Then
             J2022.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -527,7 +527,7 @@ Partial Public Class TALRORA11画
             J2022.Text = String.Format("{0:###,###,###,##0}", CDec(J2022.Text))
         End If
         J2026.Text = StrConv(J2026.Text, VbStrConv.Narrow)
-        If IsNumeric(J2026.Text) = False Then
+        If Decimal.TryParse(J2026.Text, Nothing) = False Then
             J2026.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -537,7 +537,7 @@ Partial Public Class TALRORA11画
             J2026.Text = String.Format("{0:###,###,###,##0}", CDec(J2026.Text))
         End If
         J2032.Text = StrConv(J2032.Text, VbStrConv.Narrow)
-        If IsNumeric(J2032.Text) = False Then
+        If Decimal.TryParse(J2032.Text, Nothing) = False Then
             J2032.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -547,7 +547,7 @@ Partial Public Class TALRORA11画
             J2032.Text = String.Format("{0:###,###,###,##0}", CDec(J2032.Text))
         End If
         J2036.Text = StrConv(J2036.Text, VbStrConv.Narrow)
-        If IsNumeric(J2036.Text) = False Then
+        If Decimal.TryParse(J2036.Text, Nothing) = False Then
             J2036.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -557,7 +557,7 @@ Partial Public Class TALRORA11画
             J2036.Text = String.Format("{0:###,###,###,##0}", CDec(J2036.Text))
         End If
         J2061.Text = StrConv(J2061.Text, VbStrConv.Narrow)
-        If IsNumeric(J2061.Text) = False Then
+        If Decimal.TryParse(J2061.Text, Nothing) = False Then
             J2061.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -567,7 +567,7 @@ Partial Public Class TALRORA11画
             J2061.Text = String.Format("{0:###,###,###,##0}", CDec(J2061.Text))
         End If
         J2062.Text = StrConv(J2062.Text, VbStrConv.Narrow)
-        If IsNumeric(J2062.Text) = False Then
+        If Decimal.TryParse(J2062.Text, Nothing) = False Then
             J2062.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -577,7 +577,7 @@ Partial Public Class TALRORA11画
             J2062.Text = String.Format("{0:###,###,###,##0}", CDec(J2062.Text))
         End If
         J2066.Text = StrConv(J2066.Text, VbStrConv.Narrow)
-        If IsNumeric(J2066.Text) = False Then
+        If Decimal.TryParse(J2066.Text, Nothing) = False Then
             J2066.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -587,7 +587,7 @@ Partial Public Class TALRORA11画
             J2066.Text = String.Format("{0:###,###,###,##0}", CDec(J2066.Text))
         End If
         J2081.Text = StrConv(J2081.Text, VbStrConv.Narrow)
-        If IsNumeric(J2081.Text) = False Then
+        If Decimal.TryParse(J2081.Text, Nothing) = False Then
             J2081.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -597,7 +597,7 @@ Partial Public Class TALRORA11画
             J2081.Text = String.Format("{0:###,###,###,##0}", CDec(J2081.Text))
         End If
         J2082.Text = StrConv(J2082.Text, VbStrConv.Narrow)
-        If IsNumeric(J2082.Text) = False Then
+        If Decimal.TryParse(J2082.Text, Nothing) = False Then
             J2082.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -607,7 +607,7 @@ Partial Public Class TALRORA11画
             J2082.Text = String.Format("{0:###,###,###,##0}", CDec(J2082.Text))
         End If
         J2086.Text = StrConv(J2086.Text, VbStrConv.Narrow)
-        If IsNumeric(J2086.Text) = False Then
+        If Decimal.TryParse(J2086.Text, Nothing) = False Then
             J2086.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -617,7 +617,7 @@ Partial Public Class TALRORA11画
             J2086.Text = String.Format("{0:###,###,###,##0}", CDec(J2086.Text))
         End If
         J7011.Text = StrConv(J7011.Text, VbStrConv.Narrow)
-        If IsNumeric(J7011.Text) = False Then
+        If Decimal.TryParse(J7011.Text, Nothing) = False Then
             J7011.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -627,7 +627,7 @@ Partial Public Class TALRORA11画
             J7011.Text = String.Format("{0:###,###,###,##0}", CDec(J7011.Text))
         End If
         J7012.Text = StrConv(J7012.Text, VbStrConv.Narrow)
-        If IsNumeric(J7012.Text) = False Then
+        If Decimal.TryParse(J7012.Text, Nothing) = False Then
             J7012.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -637,7 +637,7 @@ Partial Public Class TALRORA11画
             J7012.Text = String.Format("{0:###,###,###,##0}", CDec(J7012.Text))
         End If
         J7016.Text = StrConv(J7016.Text, VbStrConv.Narrow)
-        If IsNumeric(J7016.Text) = False Then
+        If Decimal.TryParse(J7016.Text, Nothing) = False Then
             J7016.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -647,7 +647,7 @@ Partial Public Class TALRORA11画
             J7016.Text = String.Format("{0:###,###,###,##0}", CDec(J7016.Text))
         End If
         J7021.Text = StrConv(J7021.Text, VbStrConv.Narrow)
-        If IsNumeric(J7021.Text) = False Then
+        If Decimal.TryParse(J7021.Text, Nothing) = False Then
             J7021.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -657,7 +657,7 @@ Partial Public Class TALRORA11画
             J7021.Text = String.Format("{0:###,###,###,##0}", CDec(J7021.Text))
         End If
         J7022.Text = StrConv(J7022.Text, VbStrConv.Narrow)
-        If IsNumeric(J7022.Text) = False Then
+        If Decimal.TryParse(J7022.Text, Nothing) = False Then
             J7022.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -667,7 +667,7 @@ Partial Public Class TALRORA11画
             J7022.Text = String.Format("{0:###,###,###,##0}", CDec(J7022.Text))
         End If
         J7026.Text = StrConv(J7026.Text, VbStrConv.Narrow)
-        If IsNumeric(J7026.Text) = False Then
+        If Decimal.TryParse(J7026.Text, Nothing) = False Then
             J7026.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -677,7 +677,7 @@ Partial Public Class TALRORA11画
             J7026.Text = String.Format("{0:###,###,###,##0}", CDec(J7026.Text))
         End If
         J7032.Text = StrConv(J7032.Text, VbStrConv.Narrow)
-        If IsNumeric(J7032.Text) = False Then
+        If Decimal.TryParse(J7032.Text, Nothing) = False Then
             J7032.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -687,7 +687,7 @@ Partial Public Class TALRORA11画
             J7032.Text = String.Format("{0:###,###,###,##0}", CDec(J7032.Text))
         End If
         J7036.Text = StrConv(J7036.Text, VbStrConv.Narrow)
-        If IsNumeric(J7036.Text) = False Then
+        If Decimal.TryParse(J7036.Text, Nothing) = False Then
             J7036.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -697,7 +697,7 @@ Partial Public Class TALRORA11画
             J7036.Text = String.Format("{0:###,###,###,##0}", CDec(J7036.Text))
         End If
         J7061.Text = StrConv(J7061.Text, VbStrConv.Narrow)
-        If IsNumeric(J7061.Text) = False Then
+        If Decimal.TryParse(J7061.Text, Nothing) = False Then
             J7061.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -707,7 +707,7 @@ Partial Public Class TALRORA11画
             J7061.Text = String.Format("{0:###,###,###,##0}", CDec(J7061.Text))
         End If
         J7062.Text = StrConv(J7062.Text, VbStrConv.Narrow)
-        If IsNumeric(J7062.Text) = False Then
+        If Decimal.TryParse(J7062.Text, Nothing) = False Then
             J7062.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -717,7 +717,7 @@ Partial Public Class TALRORA11画
             J7062.Text = String.Format("{0:###,###,###,##0}", CDec(J7062.Text))
         End If
         J7066.Text = StrConv(J7066.Text, VbStrConv.Narrow)
-        If IsNumeric(J7066.Text) = False Then
+        If Decimal.TryParse(J7066.Text, Nothing) = False Then
             J7066.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -727,7 +727,7 @@ Partial Public Class TALRORA11画
             J7066.Text = String.Format("{0:###,###,###,##0}", CDec(J7066.Text))
         End If
         J7081.Text = StrConv(J7081.Text, VbStrConv.Narrow)
-        If IsNumeric(J7081.Text) = False Then
+        If Decimal.TryParse(J7081.Text, Nothing) = False Then
             J7081.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -737,7 +737,7 @@ Partial Public Class TALRORA11画
             J7081.Text = String.Format("{0:###,###,###,##0}", CDec(J7081.Text))
         End If
         J7082.Text = StrConv(J7082.Text, VbStrConv.Narrow)
-        If IsNumeric(J7082.Text) = False Then
+        If Decimal.TryParse(J7082.Text, Nothing) = False Then
             J7082.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -747,7 +747,7 @@ Partial Public Class TALRORA11画
             J7082.Text = String.Format("{0:###,###,###,##0}", CDec(J7082.Text))
         End If
         J7086.Text = StrConv(J7086.Text, VbStrConv.Narrow)
-        If IsNumeric(J7086.Text) = False Then
+        If Decimal.TryParse(J7086.Text, Nothing) = False Then
             J7086.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -757,7 +757,7 @@ Partial Public Class TALRORA11画
             J7086.Text = String.Format("{0:###,###,###,##0}", CDec(J7086.Text))
         End If
         J3011.Text = StrConv(J3011.Text, VbStrConv.Narrow)
-        If IsNumeric(J3011.Text) = False Then
+        If Decimal.TryParse(J3011.Text, Nothing) = False Then
             J3011.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -767,7 +767,7 @@ Partial Public Class TALRORA11画
             J3011.Text = String.Format("{0:###,###,###,##0}", CDec(J3011.Text))
         End If
         J3012.Text = StrConv(J3012.Text, VbStrConv.Narrow)
-        If IsNumeric(J3012.Text) = False Then
+        If Decimal.TryParse(J3012.Text, Nothing) = False Then
             J3012.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -777,7 +777,7 @@ Partial Public Class TALRORA11画
             J3012.Text = String.Format("{0:###,###,###,##0}", CDec(J3012.Text))
         End If
         J3016.Text = StrConv(J3016.Text, VbStrConv.Narrow)
-        If IsNumeric(J3016.Text) = False Then
+        If Decimal.TryParse(J3016.Text, Nothing) = False Then
             J3016.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -787,7 +787,7 @@ Partial Public Class TALRORA11画
             J3016.Text = String.Format("{0:###,###,###,##0}", CDec(J3016.Text))
         End If
         J3021.Text = StrConv(J3021.Text, VbStrConv.Narrow)
-        If IsNumeric(J3021.Text) = False Then
+        If Decimal.TryParse(J3021.Text, Nothing) = False Then
             J3021.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -797,7 +797,7 @@ Partial Public Class TALRORA11画
             J3021.Text = String.Format("{0:###,###,###,##0}", CDec(J3021.Text))
         End If
         J3022.Text = StrConv(J3022.Text, VbStrConv.Narrow)
-        If IsNumeric(J3022.Text) = False Then
+        If Decimal.TryParse(J3022.Text, Nothing) = False Then
             J3022.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -807,7 +807,7 @@ Partial Public Class TALRORA11画
             J3022.Text = String.Format("{0:###,###,###,##0}", CDec(J3022.Text))
         End If
         J3026.Text = StrConv(J3026.Text, VbStrConv.Narrow)
-        If IsNumeric(J3026.Text) = False Then
+        If Decimal.TryParse(J3026.Text, Nothing) = False Then
             J3026.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -817,7 +817,7 @@ Partial Public Class TALRORA11画
             J3026.Text = String.Format("{0:###,###,###,##0}", CDec(J3026.Text))
         End If
         J3032.Text = StrConv(J3032.Text, VbStrConv.Narrow)
-        If IsNumeric(J3032.Text) = False Then
+        If Decimal.TryParse(J3032.Text, Nothing) = False Then
             J3032.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -827,7 +827,7 @@ Partial Public Class TALRORA11画
             J3032.Text = String.Format("{0:###,###,###,##0}", CDec(J3032.Text))
         End If
         J3036.Text = StrConv(J3036.Text, VbStrConv.Narrow)
-        If IsNumeric(J3036.Text) = False Then
+        If Decimal.TryParse(J3036.Text, Nothing) = False Then
             J3036.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -837,7 +837,7 @@ Partial Public Class TALRORA11画
             J3036.Text = String.Format("{0:###,###,###,##0}", CDec(J3036.Text))
         End If
         J3061.Text = StrConv(J3061.Text, VbStrConv.Narrow)
-        If IsNumeric(J3061.Text) = False Then
+        If Decimal.TryParse(J3061.Text, Nothing) = False Then
             J3061.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -847,7 +847,7 @@ Partial Public Class TALRORA11画
             J3061.Text = String.Format("{0:###,###,###,##0}", CDec(J3061.Text))
         End If
         J3062.Text = StrConv(J3062.Text, VbStrConv.Narrow)
-        If IsNumeric(J3062.Text) = False Then
+        If Decimal.TryParse(J3062.Text, Nothing) = False Then
             J3062.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -857,7 +857,7 @@ Partial Public Class TALRORA11画
             J3062.Text = String.Format("{0:###,###,###,##0}", CDec(J3062.Text))
         End If
         J3066.Text = StrConv(J3066.Text, VbStrConv.Narrow)
-        If IsNumeric(J3066.Text) = False Then
+        If Decimal.TryParse(J3066.Text, Nothing) = False Then
             J3066.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -867,7 +867,7 @@ Partial Public Class TALRORA11画
             J3066.Text = String.Format("{0:###,###,###,##0}", CDec(J3066.Text))
         End If
         J3081.Text = StrConv(J3081.Text, VbStrConv.Narrow)
-        If IsNumeric(J3081.Text) = False Then
+        If Decimal.TryParse(J3081.Text, Nothing) = False Then
             J3081.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -877,7 +877,7 @@ Partial Public Class TALRORA11画
             J3081.Text = String.Format("{0:###,###,###,##0}", CDec(J3081.Text))
         End If
         J3082.Text = StrConv(J3082.Text, VbStrConv.Narrow)
-        If IsNumeric(J3082.Text) = False Then
+        If Decimal.TryParse(J3082.Text, Nothing) = False Then
             J3082.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -887,7 +887,7 @@ Partial Public Class TALRORA11画
             J3082.Text = String.Format("{0:###,###,###,##0}", CDec(J3082.Text))
         End If
         J3086.Text = StrConv(J3086.Text, VbStrConv.Narrow)
-        If IsNumeric(J3086.Text) = False Then
+        If Decimal.TryParse(J3086.Text, Nothing) = False Then
             J3086.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -897,7 +897,7 @@ Partial Public Class TALRORA11画
             J3086.Text = String.Format("{0:###,###,###,##0}", CDec(J3086.Text))
         End If
         J5011.Text = StrConv(J5011.Text, VbStrConv.Narrow)
-        If IsNumeric(J5011.Text) = False Then
+        If Decimal.TryParse(J5011.Text, Nothing) = False Then
             J5011.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -907,7 +907,7 @@ Partial Public Class TALRORA11画
             J5011.Text = String.Format("{0:###,###,###,##0}", CDec(J5011.Text))
         End If
         J5012.Text = StrConv(J5012.Text, VbStrConv.Narrow)
-        If IsNumeric(J5012.Text) = False Then
+        If Decimal.TryParse(J5012.Text, Nothing) = False Then
             J5012.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -917,7 +917,7 @@ Partial Public Class TALRORA11画
             J5012.Text = String.Format("{0:###,###,###,##0}", CDec(J5012.Text))
         End If
         J5016.Text = StrConv(J5016.Text, VbStrConv.Narrow)
-        If IsNumeric(J5016.Text) = False Then
+        If Decimal.TryParse(J5016.Text, Nothing) = False Then
             J5016.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -927,7 +927,7 @@ Partial Public Class TALRORA11画
             J5016.Text = String.Format("{0:###,###,###,##0}", CDec(J5016.Text))
         End If
         J5021.Text = StrConv(J5021.Text, VbStrConv.Narrow)
-        If IsNumeric(J5021.Text) = False Then
+        If Decimal.TryParse(J5021.Text, Nothing) = False Then
             J5021.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -937,7 +937,7 @@ Partial Public Class TALRORA11画
             J5021.Text = String.Format("{0:###,###,###,##0}", CDec(J5021.Text))
         End If
         J5022.Text = StrConv(J5022.Text, VbStrConv.Narrow)
-        If IsNumeric(J5022.Text) = False Then
+        If Decimal.TryParse(J5022.Text, Nothing) = False Then
             J5022.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -947,7 +947,7 @@ Partial Public Class TALRORA11画
             J5022.Text = String.Format("{0:###,###,###,##0}", CDec(J5022.Text))
         End If
         J5026.Text = StrConv(J5026.Text, VbStrConv.Narrow)
-        If IsNumeric(J5026.Text) = False Then
+        If Decimal.TryParse(J5026.Text, Nothing) = False Then
             J5026.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -957,7 +957,7 @@ Partial Public Class TALRORA11画
             J5026.Text = String.Format("{0:###,###,###,##0}", CDec(J5026.Text))
         End If
         J5032.Text = StrConv(J5032.Text, VbStrConv.Narrow)
-        If IsNumeric(J5032.Text) = False Then
+        If Decimal.TryParse(J5032.Text, Nothing) = False Then
             J5032.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -967,7 +967,7 @@ Partial Public Class TALRORA11画
             J5032.Text = String.Format("{0:###,###,###,##0}", CDec(J5032.Text))
         End If
         J5036.Text = StrConv(J5036.Text, VbStrConv.Narrow)
-        If IsNumeric(J5036.Text) = False Then
+        If Decimal.TryParse(J5036.Text, Nothing) = False Then
             J5036.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -977,7 +977,7 @@ Partial Public Class TALRORA11画
             J5036.Text = String.Format("{0:###,###,###,##0}", CDec(J5036.Text))
         End If
         J5061.Text = StrConv(J5061.Text, VbStrConv.Narrow)
-        If IsNumeric(J5061.Text) = False Then
+        If Decimal.TryParse(J5061.Text, Nothing) = False Then
             J5061.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -987,7 +987,7 @@ Partial Public Class TALRORA11画
             J5061.Text = String.Format("{0:###,###,###,##0}", CDec(J5061.Text))
         End If
         J5062.Text = StrConv(J5062.Text, VbStrConv.Narrow)
-        If IsNumeric(J5062.Text) = False Then
+        If Decimal.TryParse(J5062.Text, Nothing) = False Then
             J5062.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -997,7 +997,7 @@ Partial Public Class TALRORA11画
             J5062.Text = String.Format("{0:###,###,###,##0}", CDec(J5062.Text))
         End If
         J5066.Text = StrConv(J5066.Text, VbStrConv.Narrow)
-        If IsNumeric(J5066.Text) = False Then
+        If Decimal.TryParse(J5066.Text, Nothing) = False Then
             J5066.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -1007,7 +1007,7 @@ Partial Public Class TALRORA11画
             J5066.Text = String.Format("{0:###,###,###,##0}", CDec(J5066.Text))
         End If
         J5081.Text = StrConv(J5081.Text, VbStrConv.Narrow)
-        If IsNumeric(J5081.Text) = False Then
+        If Decimal.TryParse(J5081.Text, Nothing) = False Then
             J5081.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -1017,7 +1017,7 @@ Partial Public Class TALRORA11画
             J5081.Text = String.Format("{0:###,###,###,##0}", CDec(J5081.Text))
         End If
         J5082.Text = StrConv(J5082.Text, VbStrConv.Narrow)
-        If IsNumeric(J5082.Text) = False Then
+        If Decimal.TryParse(J5082.Text, Nothing) = False Then
             J5082.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -1027,7 +1027,7 @@ Partial Public Class TALRORA11画
             J5082.Text = String.Format("{0:###,###,###,##0}", CDec(J5082.Text))
         End If
         J5086.Text = StrConv(J5086.Text, VbStrConv.Narrow)
-        If IsNumeric(J5086.Text) = False Then
+        If Decimal.TryParse(J5086.Text, Nothing) = False Then
             J5086.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -1039,7 +1039,7 @@ Partial Public Class TALRORA11画
         ' The J4 boxes are checked last, so one of them gets focus only when every box above it
         ' passed.
         J4011.Text = StrConv(J4011.Text, VbStrConv.Narrow)
-        If IsNumeric(J4011.Text) = False Then
+        If Decimal.TryParse(J4011.Text, Nothing) = False Then
             J4011.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -1049,7 +1049,7 @@ Partial Public Class TALRORA11画
             J4011.Text = String.Format("{0:###,###,###,##0}", CDec(J4011.Text))
         End If
         J4012.Text = StrConv(J4012.Text, VbStrConv.Narrow)
-        If IsNumeric(J4012.Text) = False Then
+        If Decimal.TryParse(J4012.Text, Nothing) = False Then
             J4012.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -1059,7 +1059,7 @@ Partial Public Class TALRORA11画
             J4012.Text = String.Format("{0:###,###,###,##0}", CDec(J4012.Text))
         End If
         J4016.Text = StrConv(J4016.Text, VbStrConv.Narrow)
-        If IsNumeric(J4016.Text) = False Then
+        If Decimal.TryParse(J4016.Text, Nothing) = False Then
             J4016.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -1069,7 +1069,7 @@ Partial Public Class TALRORA11画
             J4016.Text = String.Format("{0:###,###,###,##0}", CDec(J4016.Text))
         End If
         J4021.Text = StrConv(J4021.Text, VbStrConv.Narrow)
-        If IsNumeric(J4021.Text) = False Then
+        If Decimal.TryParse(J4021.Text, Nothing) = False Then
             J4021.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -1079,7 +1079,7 @@ Partial Public Class TALRORA11画
             J4021.Text = String.Format("{0:###,###,###,##0}", CDec(J4021.Text))
         End If
         J4022.Text = StrConv(J4022.Text, VbStrConv.Narrow)
-        If IsNumeric(J4022.Text) = False Then
+        If Decimal.TryParse(J4022.Text, Nothing) = False Then
             J4022.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -1089,7 +1089,7 @@ Partial Public Class TALRORA11画
             J4022.Text = String.Format("{0:###,###,###,##0}", CDec(J4022.Text))
         End If
         J4026.Text = StrConv(J4026.Text, VbStrConv.Narrow)
-        If IsNumeric(J4026.Text) = False Then
+        If Decimal.TryParse(J4026.Text, Nothing) = False Then
             J4026.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -1099,7 +1099,7 @@ Partial Public Class TALRORA11画
             J4026.Text = String.Format("{0:###,###,###,##0}", CDec(J4026.Text))
         End If
         J4032.Text = StrConv(J4032.Text, VbStrConv.Narrow)
-        If IsNumeric(J4032.Text) = False Then
+        If Decimal.TryParse(J4032.Text, Nothing) = False Then
             J4032.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -1109,7 +1109,7 @@ Partial Public Class TALRORA11画
             J4032.Text = String.Format("{0:###,###,###,##0}", CDec(J4032.Text))
         End If
         J4036.Text = StrConv(J4036.Text, VbStrConv.Narrow)
-        If IsNumeric(J4036.Text) = False Then
+        If Decimal.TryParse(J4036.Text, Nothing) = False Then
             J4036.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -1119,7 +1119,7 @@ Partial Public Class TALRORA11画
             J4036.Text = String.Format("{0:###,###,###,##0}", CDec(J4036.Text))
         End If
         J4061.Text = StrConv(J4061.Text, VbStrConv.Narrow)
-        If IsNumeric(J4061.Text) = False Then
+        If Decimal.TryParse(J4061.Text, Nothing) = False Then
             J4061.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -1129,7 +1129,7 @@ Partial Public Class TALRORA11画
             J4061.Text = String.Format("{0:###,###,###,##0}", CDec(J4061.Text))
         End If
         J4062.Text = StrConv(J4062.Text, VbStrConv.Narrow)
-        If IsNumeric(J4062.Text) = False Then
+        If Decimal.TryParse(J4062.Text, Nothing) = False Then
             J4062.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -1139,7 +1139,7 @@ Partial Public Class TALRORA11画
             J4062.Text = String.Format("{0:###,###,###,##0}", CDec(J4062.Text))
         End If
         J4066.Text = StrConv(J4066.Text, VbStrConv.Narrow)
-        If IsNumeric(J4066.Text) = False Then
+        If Decimal.TryParse(J4066.Text, Nothing) = False Then
             J4066.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -1149,7 +1149,7 @@ Partial Public Class TALRORA11画
             J4066.Text = String.Format("{0:###,###,###,##0}", CDec(J4066.Text))
         End If
         J4081.Text = StrConv(J4081.Text, VbStrConv.Narrow)
-        If IsNumeric(J4081.Text) = False Then
+        If Decimal.TryParse(J4081.Text, Nothing) = False Then
             J4081.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -1159,7 +1159,7 @@ Partial Public Class TALRORA11画
             J4081.Text = String.Format("{0:###,###,###,##0}", CDec(J4081.Text))
         End If
         J4082.Text = StrConv(J4082.Text, VbStrConv.Narrow)
-        If IsNumeric(J4082.Text) = False Then
+        If Decimal.TryParse(J4082.Text, Nothing) = False Then
             J4082.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True
@@ -1169,7 +1169,7 @@ Partial Public Class TALRORA11画
             J4082.Text = String.Format("{0:###,###,###,##0}", CDec(J4082.Text))
         End If
         J4086.Text = StrConv(J4086.Text, VbStrConv.Narrow)
-        If IsNumeric(J4086.Text) = False Then
+        If Decimal.TryParse(J4086.Text, Nothing) = False Then
             J4086.Text = 0
             If Not ErrFlg Then
                 ErrFlg = True

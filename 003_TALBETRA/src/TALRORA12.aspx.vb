@@ -485,7 +485,7 @@ Public Class TALRORA12画
         Dim fcSTxt As TextBox = Nothing
 
         J1014.Text = StrConv(J1014.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J1014.Text) Then
+        If Not Decimal.TryParse(J1014.Text, Nothing) Then
             J1014.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -495,7 +495,7 @@ Public Class TALRORA12画
             J1014.Text = String.Format("{0:###,###,###,##0}", CDec(J1014.Text))
         End If
         J1015.Text = StrConv(J1015.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J1015.Text) Then
+        If Not Decimal.TryParse(J1015.Text, Nothing) Then
             J1015.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -505,7 +505,7 @@ Public Class TALRORA12画
             J1015.Text = String.Format("{0:###,###,###,##0}", CDec(J1015.Text))
         End If
         J1016.Text = StrConv(J1016.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J1016.Text) Then
+        If Not Decimal.TryParse(J1016.Text, Nothing) Then
             J1016.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -515,7 +515,7 @@ Public Class TALRORA12画
             J1016.Text = String.Format("{0:###,###,###,##0}", CDec(J1016.Text))
         End If
         J1017.Text = StrConv(J1017.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J1017.Text) Then
+        If Not Decimal.TryParse(J1017.Text, Nothing) Then
             J1017.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -525,7 +525,7 @@ Public Class TALRORA12画
             J1017.Text = String.Format("{0:###,###,###,##0}", CDec(J1017.Text))
         End If
         J1040.Text = StrConv(J1040.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J1040.Text) Then
+        If Not Decimal.TryParse(J1040.Text, Nothing) Then
             J1040.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -535,7 +535,7 @@ Public Class TALRORA12画
             J1040.Text = String.Format("{0:###,###,###,##0}", CDec(J1040.Text))
         End If
         J1018.Text = StrConv(J1018.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J1018.Text) Then
+        If Not Decimal.TryParse(J1018.Text, Nothing) Then
             J1018.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -545,7 +545,7 @@ Public Class TALRORA12画
             J1018.Text = String.Format("{0:###,###,###,##0}", CDec(J1018.Text))
         End If
         J1041.Text = StrConv(J1041.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J1041.Text) Then
+        If Not Decimal.TryParse(J1041.Text, Nothing) Then
             J1041.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -555,7 +555,7 @@ Public Class TALRORA12画
             J1041.Text = String.Format("{0:###,###,###,##0}", CDec(J1041.Text))
         End If
         J1042.Text = StrConv(J1042.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J1042.Text) Then
+        If Not Decimal.TryParse(J1042.Text, Nothing) Then
             J1042.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -565,7 +565,7 @@ Public Class TALRORA12画
             J1042.Text = String.Format("{0:###,###,###,##0}", CDec(J1042.Text))
         End If
         J6014.Text = StrConv(J6014.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J6014.Text) Then
+        If Not Decimal.TryParse(J6014.Text, Nothing) Then
             J6014.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -575,7 +575,7 @@ Public Class TALRORA12画
             J6014.Text = String.Format("{0:###,###,###,##0}", CDec(J6014.Text))
         End If
         J6015.Text = StrConv(J6015.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J6015.Text) Then
+        If Not Decimal.TryParse(J6015.Text, Nothing) Then
             J6015.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -585,7 +585,7 @@ Public Class TALRORA12画
             J6015.Text = String.Format("{0:###,###,###,##0}", CDec(J6015.Text))
         End If
         J6016.Text = StrConv(J6016.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J6016.Text) Then
+        If Not Decimal.TryParse(J6016.Text, Nothing) Then
             J6016.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -595,7 +595,7 @@ Public Class TALRORA12画
             J6016.Text = String.Format("{0:###,###,###,##0}", CDec(J6016.Text))
         End If
         J6017.Text = StrConv(J6017.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J6017.Text) Then
+        If Not Decimal.TryParse(J6017.Text, Nothing) Then
             J6017.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -605,7 +605,7 @@ Public Class TALRORA12画
             J6017.Text = String.Format("{0:###,###,###,##0}", CDec(J6017.Text))
         End If
         J6040.Text = StrConv(J6040.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J6040.Text) Then
+        If Not Decimal.TryParse(J6040.Text, Nothing) Then
             J6040.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -615,7 +615,7 @@ Public Class TALRORA12画
             J6040.Text = String.Format("{0:###,###,###,##0}", CDec(J6040.Text))
         End If
         J6018.Text = StrConv(J6018.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J6018.Text) Then
+        If Not Decimal.TryParse(J6018.Text, Nothing) Then
             J6018.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -625,7 +625,7 @@ Public Class TALRORA12画
             J6018.Text = String.Format("{0:###,###,###,##0}", CDec(J6018.Text))
         End If
         J6041.Text = StrConv(J6041.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J6041.Text) Then
+        If Not Decimal.TryParse(J6041.Text, Nothing) Then
             J6041.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -635,7 +635,7 @@ Public Class TALRORA12画
             J6041.Text = String.Format("{0:###,###,###,##0}", CDec(J6041.Text))
         End If
         J2014.Text = StrConv(J2014.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J2014.Text) Then
+        If Not Decimal.TryParse(J2014.Text, Nothing) Then
             J2014.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -645,7 +645,7 @@ Public Class TALRORA12画
             J2014.Text = String.Format("{0:###,###,###,##0}", CDec(J2014.Text))
         End If
         J2015.Text = StrConv(J2015.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J2015.Text) Then
+        If Not Decimal.TryParse(J2015.Text, Nothing) Then
             J2015.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -655,7 +655,7 @@ Public Class TALRORA12画
             J2015.Text = String.Format("{0:###,###,###,##0}", CDec(J2015.Text))
         End If
         J2016.Text = StrConv(J2016.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J2016.Text) Then
+        If Not Decimal.TryParse(J2016.Text, Nothing) Then
             J2016.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -665,7 +665,7 @@ Public Class TALRORA12画
             J2016.Text = String.Format("{0:###,###,###,##0}", CDec(J2016.Text))
         End If
         J2017.Text = StrConv(J2017.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J2017.Text) Then
+        If Not Decimal.TryParse(J2017.Text, Nothing) Then
             J2017.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -675,7 +675,7 @@ Public Class TALRORA12画
             J2017.Text = String.Format("{0:###,###,###,##0}", CDec(J2017.Text))
         End If
         J2040.Text = StrConv(J2040.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J2040.Text) Then
+        If Not Decimal.TryParse(J2040.Text, Nothing) Then
             J2040.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -685,7 +685,7 @@ Public Class TALRORA12画
             J2040.Text = String.Format("{0:###,###,###,##0}", CDec(J2040.Text))
         End If
         J2018.Text = StrConv(J2018.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J2018.Text) Then
+        If Not Decimal.TryParse(J2018.Text, Nothing) Then
             J2018.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -695,7 +695,7 @@ Public Class TALRORA12画
             J2018.Text = String.Format("{0:###,###,###,##0}", CDec(J2018.Text))
         End If
         J2041.Text = StrConv(J2041.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J2041.Text) Then
+        If Not Decimal.TryParse(J2041.Text, Nothing) Then
             J2041.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -705,7 +705,7 @@ Public Class TALRORA12画
             J2041.Text = String.Format("{0:###,###,###,##0}", CDec(J2041.Text))
         End If
         J3014.Text = StrConv(J3014.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J3014.Text) Then
+        If Not Decimal.TryParse(J3014.Text, Nothing) Then
             J3014.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -715,7 +715,7 @@ Public Class TALRORA12画
             J3014.Text = String.Format("{0:###,###,###,##0}", CDec(J3014.Text))
         End If
         J3015.Text = StrConv(J3015.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J3015.Text) Then
+        If Not Decimal.TryParse(J3015.Text, Nothing) Then
             J3015.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -725,7 +725,7 @@ Public Class TALRORA12画
             J3015.Text = String.Format("{0:###,###,###,##0}", CDec(J3015.Text))
         End If
         J3016.Text = StrConv(J3016.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J3016.Text) Then
+        If Not Decimal.TryParse(J3016.Text, Nothing) Then
             J3016.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -735,7 +735,7 @@ Public Class TALRORA12画
             J3016.Text = String.Format("{0:###,###,###,##0}", CDec(J3016.Text))
         End If
         J3017.Text = StrConv(J3017.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J3017.Text) Then
+        If Not Decimal.TryParse(J3017.Text, Nothing) Then
             J3017.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -745,7 +745,7 @@ Public Class TALRORA12画
             J3017.Text = String.Format("{0:###,###,###,##0}", CDec(J3017.Text))
         End If
         J3040.Text = StrConv(J3040.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J3040.Text) Then
+        If Not Decimal.TryParse(J3040.Text, Nothing) Then
             J3040.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -755,7 +755,7 @@ Public Class TALRORA12画
             J3040.Text = String.Format("{0:###,###,###,##0}", CDec(J3040.Text))
         End If
         J3018.Text = StrConv(J3018.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J3018.Text) Then
+        If Not Decimal.TryParse(J3018.Text, Nothing) Then
             J3018.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -765,7 +765,7 @@ Public Class TALRORA12画
             J3018.Text = String.Format("{0:###,###,###,##0}", CDec(J3018.Text))
         End If
         J3041.Text = StrConv(J3041.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J3041.Text) Then
+        If Not Decimal.TryParse(J3041.Text, Nothing) Then
             J3041.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -775,7 +775,7 @@ Public Class TALRORA12画
             J3041.Text = String.Format("{0:###,###,###,##0}", CDec(J3041.Text))
         End If
         J4014.Text = StrConv(J4014.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J4014.Text) Then
+        If Not Decimal.TryParse(J4014.Text, Nothing) Then
             J4014.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -785,7 +785,7 @@ Public Class TALRORA12画
             J4014.Text = String.Format("{0:###,###,###,##0}", CDec(J4014.Text))
         End If
         J4015.Text = StrConv(J4015.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J4015.Text) Then
+        If Not Decimal.TryParse(J4015.Text, Nothing) Then
             J4015.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -795,7 +795,7 @@ Public Class TALRORA12画
             J4015.Text = String.Format("{0:###,###,###,##0}", CDec(J4015.Text))
         End If
         J4016.Text = StrConv(J4016.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J4016.Text) Then
+        If Not Decimal.TryParse(J4016.Text, Nothing) Then
             J4016.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -805,7 +805,7 @@ Public Class TALRORA12画
             J4016.Text = String.Format("{0:###,###,###,##0}", CDec(J4016.Text))
         End If
         J4017.Text = StrConv(J4017.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J4017.Text) Then
+        If Not Decimal.TryParse(J4017.Text, Nothing) Then
             J4017.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -815,7 +815,7 @@ Public Class TALRORA12画
             J4017.Text = String.Format("{0:###,###,###,##0}", CDec(J4017.Text))
         End If
         J4040.Text = StrConv(J4040.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J4040.Text) Then
+        If Not Decimal.TryParse(J4040.Text, Nothing) Then
             J4040.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -825,7 +825,7 @@ Public Class TALRORA12画
             J4040.Text = String.Format("{0:###,###,###,##0}", CDec(J4040.Text))
         End If
         J4018.Text = StrConv(J4018.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J4018.Text) Then
+        If Not Decimal.TryParse(J4018.Text, Nothing) Then
             J4018.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -835,7 +835,7 @@ Public Class TALRORA12画
             J4018.Text = String.Format("{0:###,###,###,##0}", CDec(J4018.Text))
         End If
         J4041.Text = StrConv(J4041.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J4041.Text) Then
+        If Not Decimal.TryParse(J4041.Text, Nothing) Then
             J4041.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -845,7 +845,7 @@ Public Class TALRORA12画
             J4041.Text = String.Format("{0:###,###,###,##0}", CDec(J4041.Text))
         End If
         J7014.Text = StrConv(J7014.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J7014.Text) Then
+        If Not Decimal.TryParse(J7014.Text, Nothing) Then
             J7014.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True

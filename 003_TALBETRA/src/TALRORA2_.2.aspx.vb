@@ -478,7 +478,7 @@ Public Class TALRORA2画
         ' StrConv turns full-width digits into narrow ones before the numeric test, so "１２３" is
         ' accepted as 123. Input that is not numeric is replaced by 0, and only the first failing
         ' box receives focus.
-        If Not IsNumeric(J0011.Text) Then
+        If Not Decimal.TryParse(J0011.Text, Nothing) Then
             J0011.Text = CStr(0)
             If Not bolErrFlag Then
                 bolErrFlag = True
@@ -491,7 +491,7 @@ Public Class TALRORA2画
         End If
 
         J0012.Text = StrConv(J0012.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0012.Text) Then
+        If Not Decimal.TryParse(J0012.Text, Nothing) Then
             J0012.Text = CStr(0)
             If Not bolErrFlag Then
                 bolErrFlag = True
@@ -502,7 +502,7 @@ Public Class TALRORA2画
         End If
 
         J0013.Text = StrConv(J0013.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0013.Text) Then
+        If Not Decimal.TryParse(J0013.Text, Nothing) Then
             J0013.Text = CStr(0)
             If Not bolErrFlag Then
                 bolErrFlag = True
@@ -513,7 +513,7 @@ Public Class TALRORA2画
         End If
 
         J0014.Text = StrConv(J0014.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0014.Text) Then
+        If Not Decimal.TryParse(J0014.Text, Nothing) Then
             J0014.Text = CStr(0)
             If Not bolErrFlag Then
                 bolErrFlag = True
@@ -525,7 +525,7 @@ Public Class TALRORA2画
 
         '【ＣＬＳ−２】
         J0021.Text = StrConv(J0021.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0021.Text) Then
+        If Not Decimal.TryParse(J0021.Text, Nothing) Then
             J0021.Text = CStr(0)
             If Not bolErrFlag Then
                 bolErrFlag = True
@@ -536,7 +536,7 @@ Public Class TALRORA2画
         End If
 
         J0022.Text = StrConv(J0022.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0022.Text) Then
+        If Not Decimal.TryParse(J0022.Text, Nothing) Then
             J0022.Text = CStr(0)
             If Not bolErrFlag Then
                 bolErrFlag = True
@@ -547,7 +547,7 @@ Public Class TALRORA2画
         End If
 
         J0023.Text = StrConv(J0023.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0023.Text) Then
+        If Not Decimal.TryParse(J0023.Text, Nothing) Then
             J0023.Text = CStr(0)
             If Not bolErrFlag Then
                 bolErrFlag = True
@@ -558,7 +558,7 @@ Public Class TALRORA2画
         End If
 
         J0024.Text = StrConv(J0024.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0024.Text) Then
+        If Not Decimal.TryParse(J0024.Text, Nothing) Then
             J0024.Text = CStr(0)
             If Not bolErrFlag Then
                 bolErrFlag = True
@@ -570,7 +570,7 @@ Public Class TALRORA2画
 
         '【ＣＬＳ−３】
         J0031.Text = StrConv(J0031.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0031.Text) Then
+        If Not Decimal.TryParse(J0031.Text, Nothing) Then
             J0031.Text = CStr(0)
             If Not bolErrFlag Then
                 bolErrFlag = True
@@ -581,7 +581,7 @@ Public Class TALRORA2画
         End If
 
         J0032.Text = StrConv(J0032.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0032.Text) Then
+        If Not Decimal.TryParse(J0032.Text, Nothing) Then
             J0032.Text = CStr(0)
             If Not bolErrFlag Then
                 bolErrFlag = True
@@ -592,7 +592,7 @@ Public Class TALRORA2画
         End If
 
         J0034.Text = StrConv(J0034.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0034.Text) Then
+        If Not Decimal.TryParse(J0034.Text, Nothing) Then
             J0034.Text = CStr(0)
             If Not bolErrFlag Then
                 bolErrFlag = True
@@ -603,7 +603,7 @@ Public Class TALRORA2画
         End If
 
         J0035.Text = StrConv(J0035.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0035.Text) Then
+        If Not Decimal.TryParse(J0035.Text, Nothing) Then
             J0035.Text = CStr(0)
             If Not bolErrFlag Then
                 bolErrFlag = True
@@ -615,7 +615,7 @@ Public Class TALRORA2画
 
         '【ＣＬＳ−４】
         J0041.Text = StrConv(J0041.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0041.Text) Then
+        If Not Decimal.TryParse(J0041.Text, Nothing) Then
             J0041.Text = CStr(0)
             If Not bolErrFlag Then
                 bolErrFlag = True
@@ -626,7 +626,7 @@ Public Class TALRORA2画
         End If
 
         J0042.Text = StrConv(J0042.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0042.Text) Then
+        If Not Decimal.TryParse(J0042.Text, Nothing) Then
             J0042.Text = CStr(0)
             If Not bolErrFlag Then
                 bolErrFlag = True
@@ -637,7 +637,7 @@ Public Class TALRORA2画
         End If
 
         J0044.Text = StrConv(J0044.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0044.Text) Then
+        If Not Decimal.TryParse(J0044.Text, Nothing) Then
             J0044.Text = CStr(0)
             If Not bolErrFlag Then
                 bolErrFlag = True
@@ -648,7 +648,7 @@ Public Class TALRORA2画
         End If
 
         J0045.Text = StrConv(J0045.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0045.Text) Then
+        If Not Decimal.TryParse(J0045.Text, Nothing) Then
             J0045.Text = CStr(0)
             If Not bolErrFlag Then
                 bolErrFlag = True

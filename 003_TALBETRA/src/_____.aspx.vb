@@ -22,9 +22,9 @@ Partial Public Class J07016F画
         ' tested and parsed, so full-width entry is treated like half-width entry. The narrowed
         ' text is written back before the test, so the later steps read the converted value.
         J001101.Text = StrConv(J001101.Text, VbStrConv.Narrow)
-        ' An empty box fails this test, because IsNumeric("") is False. A blank field is therefore
+        ' An empty box fails this test, because Decimal.TryParse("") is False. A blank field is therefore
         ' reset to "0" and counts as an input error, not as zero.
-        If IsNumeric(J001101.Text) = False Then
+        If Decimal.TryParse(J001101.Text, Nothing) = False Then
             ' The Integer 0 is converted to the text "0". The user's original entry is discarded,
             ' so when focus lands on the box it already shows 0, not what was typed.
             J001101.Text = 0
@@ -49,7 +49,7 @@ Partial Public Class J07016F画
         ' This box comes second in the suffix 01 group. It receives focus only when J001101
         ' passed.
         J001201.Text = StrConv(J001201.Text, VbStrConv.Narrow)
-        If IsNumeric(J001201.Text) = False Then
+        If Decimal.TryParse(J001201.Text, Nothing) = False Then
             J001201.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -62,7 +62,7 @@ Partial Public Class J07016F画
         ' Within each six-box group the J0161 box is checked between J0012 and J0014. Focus
         ' priority follows that sequence, not the numeric order of the names.
         J016101.Text = StrConv(J016101.Text, VbStrConv.Narrow)
-        If IsNumeric(J016101.Text) = False Then
+        If Decimal.TryParse(J016101.Text, Nothing) = False Then
             J016101.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -74,7 +74,7 @@ Partial Public Class J07016F画
 
         ' J001401 receives focus only when the three boxes above it in this method all passed.
         J001401.Text = StrConv(J001401.Text, VbStrConv.Narrow)
-        If IsNumeric(J001401.Text) = False Then
+        If Decimal.TryParse(J001401.Text, Nothing) = False Then
             J001401.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -85,7 +85,7 @@ Partial Public Class J07016F画
         End If
 
         J001501.Text = StrConv(J001501.Text, VbStrConv.Narrow)
-        If IsNumeric(J001501.Text) = False Then
+        If Decimal.TryParse(J001501.Text, Nothing) = False Then
             J001501.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -98,7 +98,7 @@ Partial Public Class J07016F画
         ' J001601 is the last box of the suffix 01 group. A failure here is reported only if
         ' nothing in the group failed earlier.
         J001601.Text = StrConv(J001601.Text, VbStrConv.Narrow)
-        If IsNumeric(J001601.Text) = False Then
+        If Decimal.TryParse(J001601.Text, Nothing) = False Then
             J001601.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -111,7 +111,7 @@ Partial Public Class J07016F画
         ' Suffix 02 group, checked in the order J001102, J001202, J016102, J001402, J001502,
         ' J001602. A bad box here receives focus only when every suffix 01 box was numeric.
         J001102.Text = StrConv(J001102.Text, VbStrConv.Narrow)
-        If IsNumeric(J001102.Text) = False Then
+        If Decimal.TryParse(J001102.Text, Nothing) = False Then
             J001102.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -122,7 +122,7 @@ Partial Public Class J07016F画
         End If
 
         J001202.Text = StrConv(J001202.Text, VbStrConv.Narrow)
-        If IsNumeric(J001202.Text) = False Then
+        If Decimal.TryParse(J001202.Text, Nothing) = False Then
             J001202.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -133,7 +133,7 @@ Partial Public Class J07016F画
         End If
 
         J016102.Text = StrConv(J016102.Text, VbStrConv.Narrow)
-        If IsNumeric(J016102.Text) = False Then
+        If Decimal.TryParse(J016102.Text, Nothing) = False Then
             J016102.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -144,7 +144,7 @@ Partial Public Class J07016F画
         End If
 
         J001402.Text = StrConv(J001402.Text, VbStrConv.Narrow)
-        If IsNumeric(J001402.Text) = False Then
+        If Decimal.TryParse(J001402.Text, Nothing) = False Then
             J001402.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -155,7 +155,7 @@ Partial Public Class J07016F画
         End If
 
         J001502.Text = StrConv(J001502.Text, VbStrConv.Narrow)
-        If IsNumeric(J001502.Text) = False Then
+        If Decimal.TryParse(J001502.Text, Nothing) = False Then
             J001502.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -166,7 +166,7 @@ Partial Public Class J07016F画
         End If
 
         J001602.Text = StrConv(J001602.Text, VbStrConv.Narrow)
-        If IsNumeric(J001602.Text) = False Then
+        If Decimal.TryParse(J001602.Text, Nothing) = False Then
             J001602.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -179,7 +179,7 @@ Partial Public Class J07016F画
         ' Suffix 03 group. Its boxes can take focus only when the suffix 01 and 02 groups held
         ' numbers throughout. They are still reset or reformatted either way.
         J001103.Text = StrConv(J001103.Text, VbStrConv.Narrow)
-        If IsNumeric(J001103.Text) = False Then
+        If Decimal.TryParse(J001103.Text, Nothing) = False Then
             J001103.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -190,7 +190,7 @@ Partial Public Class J07016F画
         End If
 
         J001203.Text = StrConv(J001203.Text, VbStrConv.Narrow)
-        If IsNumeric(J001203.Text) = False Then
+        If Decimal.TryParse(J001203.Text, Nothing) = False Then
             J001203.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -201,7 +201,7 @@ Partial Public Class J07016F画
         End If
 
         J016103.Text = StrConv(J016103.Text, VbStrConv.Narrow)
-        If IsNumeric(J016103.Text) = False Then
+        If Decimal.TryParse(J016103.Text, Nothing) = False Then
             J016103.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -212,7 +212,7 @@ Partial Public Class J07016F画
         End If
 
         J001403.Text = StrConv(J001403.Text, VbStrConv.Narrow)
-        If IsNumeric(J001403.Text) = False Then
+        If Decimal.TryParse(J001403.Text, Nothing) = False Then
             J001403.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -223,7 +223,7 @@ Partial Public Class J07016F画
         End If
 
         J001503.Text = StrConv(J001503.Text, VbStrConv.Narrow)
-        If IsNumeric(J001503.Text) = False Then
+        If Decimal.TryParse(J001503.Text, Nothing) = False Then
             J001503.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -234,7 +234,7 @@ Partial Public Class J07016F画
         End If
 
         J001603.Text = StrConv(J001603.Text, VbStrConv.Narrow)
-        If IsNumeric(J001603.Text) = False Then
+        If Decimal.TryParse(J001603.Text, Nothing) = False Then
             J001603.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -247,7 +247,7 @@ Partial Public Class J07016F画
         ' Suffix 04 group, same six-box pattern. A bad box here is rewritten to "0" even when an
         ' earlier group already set the focus target.
         J001104.Text = StrConv(J001104.Text, VbStrConv.Narrow)
-        If IsNumeric(J001104.Text) = False Then
+        If Decimal.TryParse(J001104.Text, Nothing) = False Then
             J001104.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -258,7 +258,7 @@ Partial Public Class J07016F画
         End If
 
         J001204.Text = StrConv(J001204.Text, VbStrConv.Narrow)
-        If IsNumeric(J001204.Text) = False Then
+        If Decimal.TryParse(J001204.Text, Nothing) = False Then
             J001204.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -269,7 +269,7 @@ Partial Public Class J07016F画
         End If
 
         J016104.Text = StrConv(J016104.Text, VbStrConv.Narrow)
-        If IsNumeric(J016104.Text) = False Then
+        If Decimal.TryParse(J016104.Text, Nothing) = False Then
             J016104.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -280,7 +280,7 @@ Partial Public Class J07016F画
         End If
 
         J001404.Text = StrConv(J001404.Text, VbStrConv.Narrow)
-        If IsNumeric(J001404.Text) = False Then
+        If Decimal.TryParse(J001404.Text, Nothing) = False Then
             J001404.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -291,7 +291,7 @@ Partial Public Class J07016F画
         End If
 
         J001504.Text = StrConv(J001504.Text, VbStrConv.Narrow)
-        If IsNumeric(J001504.Text) = False Then
+        If Decimal.TryParse(J001504.Text, Nothing) = False Then
             J001504.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -302,7 +302,7 @@ Partial Public Class J07016F画
         End If
 
         J001604.Text = StrConv(J001604.Text, VbStrConv.Narrow)
-        If IsNumeric(J001604.Text) = False Then
+        If Decimal.TryParse(J001604.Text, Nothing) = False Then
             J001604.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -315,7 +315,7 @@ Partial Public Class J07016F画
         ' Suffix 05 group. It follows the same check order, with J016105 sitting between J001205
         ' and J001405.
         J001105.Text = StrConv(J001105.Text, VbStrConv.Narrow)
-        If IsNumeric(J001105.Text) = False Then
+        If Decimal.TryParse(J001105.Text, Nothing) = False Then
             J001105.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -326,7 +326,7 @@ Partial Public Class J07016F画
         End If
 
         J001205.Text = StrConv(J001205.Text, VbStrConv.Narrow)
-        If IsNumeric(J001205.Text) = False Then
+        If Decimal.TryParse(J001205.Text, Nothing) = False Then
             J001205.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -337,7 +337,7 @@ Partial Public Class J07016F画
         End If
 
         J016105.Text = StrConv(J016105.Text, VbStrConv.Narrow)
-        If IsNumeric(J016105.Text) = False Then
+        If Decimal.TryParse(J016105.Text, Nothing) = False Then
             J016105.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -348,7 +348,7 @@ Partial Public Class J07016F画
         End If
 
         J001405.Text = StrConv(J001405.Text, VbStrConv.Narrow)
-        If IsNumeric(J001405.Text) = False Then
+        If Decimal.TryParse(J001405.Text, Nothing) = False Then
             J001405.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -359,7 +359,7 @@ Partial Public Class J07016F画
         End If
 
         J001505.Text = StrConv(J001505.Text, VbStrConv.Narrow)
-        If IsNumeric(J001505.Text) = False Then
+        If Decimal.TryParse(J001505.Text, Nothing) = False Then
             J001505.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -370,7 +370,7 @@ Partial Public Class J07016F画
         End If
 
         J001605.Text = StrConv(J001605.Text, VbStrConv.Narrow)
-        If IsNumeric(J001605.Text) = False Then
+        If Decimal.TryParse(J001605.Text, Nothing) = False Then
             J001605.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -383,7 +383,7 @@ Partial Public Class J07016F画
         ' Suffix 06 group. This is the first point where focus can land only if thirty boxes
         ' before it all passed.
         J001106.Text = StrConv(J001106.Text, VbStrConv.Narrow)
-        If IsNumeric(J001106.Text) = False Then
+        If Decimal.TryParse(J001106.Text, Nothing) = False Then
             J001106.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -394,7 +394,7 @@ Partial Public Class J07016F画
         End If
 
         J001206.Text = StrConv(J001206.Text, VbStrConv.Narrow)
-        If IsNumeric(J001206.Text) = False Then
+        If Decimal.TryParse(J001206.Text, Nothing) = False Then
             J001206.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -405,7 +405,7 @@ Partial Public Class J07016F画
         End If
 
         J016106.Text = StrConv(J016106.Text, VbStrConv.Narrow)
-        If IsNumeric(J016106.Text) = False Then
+        If Decimal.TryParse(J016106.Text, Nothing) = False Then
             J016106.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -416,7 +416,7 @@ Partial Public Class J07016F画
         End If
 
         J001406.Text = StrConv(J001406.Text, VbStrConv.Narrow)
-        If IsNumeric(J001406.Text) = False Then
+        If Decimal.TryParse(J001406.Text, Nothing) = False Then
             J001406.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -427,7 +427,7 @@ Partial Public Class J07016F画
         End If
 
         J001506.Text = StrConv(J001506.Text, VbStrConv.Narrow)
-        If IsNumeric(J001506.Text) = False Then
+        If Decimal.TryParse(J001506.Text, Nothing) = False Then
             J001506.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -438,7 +438,7 @@ Partial Public Class J07016F画
         End If
 
         J001606.Text = StrConv(J001606.Text, VbStrConv.Narrow)
-        If IsNumeric(J001606.Text) = False Then
+        If Decimal.TryParse(J001606.Text, Nothing) = False Then
             J001606.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -451,7 +451,7 @@ Partial Public Class J07016F画
         ' Suffix 07 group, same sequence of six boxes. Blank boxes here become "0" and are counted
         ' as errors.
         J001107.Text = StrConv(J001107.Text, VbStrConv.Narrow)
-        If IsNumeric(J001107.Text) = False Then
+        If Decimal.TryParse(J001107.Text, Nothing) = False Then
             J001107.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -462,7 +462,7 @@ Partial Public Class J07016F画
         End If
 
         J001207.Text = StrConv(J001207.Text, VbStrConv.Narrow)
-        If IsNumeric(J001207.Text) = False Then
+        If Decimal.TryParse(J001207.Text, Nothing) = False Then
             J001207.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -473,7 +473,7 @@ Partial Public Class J07016F画
         End If
 
         J016107.Text = StrConv(J016107.Text, VbStrConv.Narrow)
-        If IsNumeric(J016107.Text) = False Then
+        If Decimal.TryParse(J016107.Text, Nothing) = False Then
             J016107.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -484,7 +484,7 @@ Partial Public Class J07016F画
         End If
 
         J001407.Text = StrConv(J001407.Text, VbStrConv.Narrow)
-        If IsNumeric(J001407.Text) = False Then
+        If Decimal.TryParse(J001407.Text, Nothing) = False Then
             J001407.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -495,7 +495,7 @@ Partial Public Class J07016F画
         End If
 
         J001507.Text = StrConv(J001507.Text, VbStrConv.Narrow)
-        If IsNumeric(J001507.Text) = False Then
+        If Decimal.TryParse(J001507.Text, Nothing) = False Then
             J001507.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -506,7 +506,7 @@ Partial Public Class J07016F画
         End If
 
         J001607.Text = StrConv(J001607.Text, VbStrConv.Narrow)
-        If IsNumeric(J001607.Text) = False Then
+        If Decimal.TryParse(J001607.Text, Nothing) = False Then
             J001607.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -519,7 +519,7 @@ Partial Public Class J07016F画
         ' Suffix 08 group. Each box is narrowed, tested, then either reset to "0" or regrouped
         ' with thousands separators.
         J001108.Text = StrConv(J001108.Text, VbStrConv.Narrow)
-        If IsNumeric(J001108.Text) = False Then
+        If Decimal.TryParse(J001108.Text, Nothing) = False Then
             J001108.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -530,7 +530,7 @@ Partial Public Class J07016F画
         End If
 
         J001208.Text = StrConv(J001208.Text, VbStrConv.Narrow)
-        If IsNumeric(J001208.Text) = False Then
+        If Decimal.TryParse(J001208.Text, Nothing) = False Then
             J001208.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -541,7 +541,7 @@ Partial Public Class J07016F画
         End If
 
         J016108.Text = StrConv(J016108.Text, VbStrConv.Narrow)
-        If IsNumeric(J016108.Text) = False Then
+        If Decimal.TryParse(J016108.Text, Nothing) = False Then
             J016108.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -552,7 +552,7 @@ Partial Public Class J07016F画
         End If
 
         J001408.Text = StrConv(J001408.Text, VbStrConv.Narrow)
-        If IsNumeric(J001408.Text) = False Then
+        If Decimal.TryParse(J001408.Text, Nothing) = False Then
             J001408.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -563,7 +563,7 @@ Partial Public Class J07016F画
         End If
 
         J001508.Text = StrConv(J001508.Text, VbStrConv.Narrow)
-        If IsNumeric(J001508.Text) = False Then
+        If Decimal.TryParse(J001508.Text, Nothing) = False Then
             J001508.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -574,7 +574,7 @@ Partial Public Class J07016F画
         End If
 
         J001608.Text = StrConv(J001608.Text, VbStrConv.Narrow)
-        If IsNumeric(J001608.Text) = False Then
+        If Decimal.TryParse(J001608.Text, Nothing) = False Then
             J001608.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -586,7 +586,7 @@ Partial Public Class J07016F画
 
         ' Suffix 09 group. Focus can reach these boxes only when every earlier group was numeric.
         J001109.Text = StrConv(J001109.Text, VbStrConv.Narrow)
-        If IsNumeric(J001109.Text) = False Then
+        If Decimal.TryParse(J001109.Text, Nothing) = False Then
             J001109.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -597,7 +597,7 @@ Partial Public Class J07016F画
         End If
 
         J001209.Text = StrConv(J001209.Text, VbStrConv.Narrow)
-        If IsNumeric(J001209.Text) = False Then
+        If Decimal.TryParse(J001209.Text, Nothing) = False Then
             J001209.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -608,7 +608,7 @@ Partial Public Class J07016F画
         End If
 
         J016109.Text = StrConv(J016109.Text, VbStrConv.Narrow)
-        If IsNumeric(J016109.Text) = False Then
+        If Decimal.TryParse(J016109.Text, Nothing) = False Then
             J016109.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -619,7 +619,7 @@ Partial Public Class J07016F画
         End If
 
         J001409.Text = StrConv(J001409.Text, VbStrConv.Narrow)
-        If IsNumeric(J001409.Text) = False Then
+        If Decimal.TryParse(J001409.Text, Nothing) = False Then
             J001409.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -630,7 +630,7 @@ Partial Public Class J07016F画
         End If
 
         J001509.Text = StrConv(J001509.Text, VbStrConv.Narrow)
-        If IsNumeric(J001509.Text) = False Then
+        If Decimal.TryParse(J001509.Text, Nothing) = False Then
             J001509.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -641,7 +641,7 @@ Partial Public Class J07016F画
         End If
 
         J001609.Text = StrConv(J001609.Text, VbStrConv.Narrow)
-        If IsNumeric(J001609.Text) = False Then
+        If Decimal.TryParse(J001609.Text, Nothing) = False Then
             J001609.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -653,7 +653,7 @@ Partial Public Class J07016F画
 
         ' Suffix 10 group, six boxes in the order J0011, J0012, J0161, J0014, J0015, J0016.
         J001110.Text = StrConv(J001110.Text, VbStrConv.Narrow)
-        If IsNumeric(J001110.Text) = False Then
+        If Decimal.TryParse(J001110.Text, Nothing) = False Then
             J001110.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -664,7 +664,7 @@ Partial Public Class J07016F画
         End If
 
         J001210.Text = StrConv(J001210.Text, VbStrConv.Narrow)
-        If IsNumeric(J001210.Text) = False Then
+        If Decimal.TryParse(J001210.Text, Nothing) = False Then
             J001210.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -675,7 +675,7 @@ Partial Public Class J07016F画
         End If
 
         J016110.Text = StrConv(J016110.Text, VbStrConv.Narrow)
-        If IsNumeric(J016110.Text) = False Then
+        If Decimal.TryParse(J016110.Text, Nothing) = False Then
             J016110.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -686,7 +686,7 @@ Partial Public Class J07016F画
         End If
 
         J001410.Text = StrConv(J001410.Text, VbStrConv.Narrow)
-        If IsNumeric(J001410.Text) = False Then
+        If Decimal.TryParse(J001410.Text, Nothing) = False Then
             J001410.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -697,7 +697,7 @@ Partial Public Class J07016F画
         End If
 
         J001510.Text = StrConv(J001510.Text, VbStrConv.Narrow)
-        If IsNumeric(J001510.Text) = False Then
+        If Decimal.TryParse(J001510.Text, Nothing) = False Then
             J001510.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -708,7 +708,7 @@ Partial Public Class J07016F画
         End If
 
         J001610.Text = StrConv(J001610.Text, VbStrConv.Narrow)
-        If IsNumeric(J001610.Text) = False Then
+        If Decimal.TryParse(J001610.Text, Nothing) = False Then
             J001610.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -720,7 +720,7 @@ Partial Public Class J07016F画
 
         ' Suffix 11 group. Earlier failures do not stop these boxes from being normalised.
         J001111.Text = StrConv(J001111.Text, VbStrConv.Narrow)
-        If IsNumeric(J001111.Text) = False Then
+        If Decimal.TryParse(J001111.Text, Nothing) = False Then
             J001111.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -731,7 +731,7 @@ Partial Public Class J07016F画
         End If
 
         J001211.Text = StrConv(J001211.Text, VbStrConv.Narrow)
-        If IsNumeric(J001211.Text) = False Then
+        If Decimal.TryParse(J001211.Text, Nothing) = False Then
             J001211.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -742,7 +742,7 @@ Partial Public Class J07016F画
         End If
 
         J016111.Text = StrConv(J016111.Text, VbStrConv.Narrow)
-        If IsNumeric(J016111.Text) = False Then
+        If Decimal.TryParse(J016111.Text, Nothing) = False Then
             J016111.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -753,7 +753,7 @@ Partial Public Class J07016F画
         End If
 
         J001411.Text = StrConv(J001411.Text, VbStrConv.Narrow)
-        If IsNumeric(J001411.Text) = False Then
+        If Decimal.TryParse(J001411.Text, Nothing) = False Then
             J001411.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -764,7 +764,7 @@ Partial Public Class J07016F画
         End If
 
         J001511.Text = StrConv(J001511.Text, VbStrConv.Narrow)
-        If IsNumeric(J001511.Text) = False Then
+        If Decimal.TryParse(J001511.Text, Nothing) = False Then
             J001511.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -775,7 +775,7 @@ Partial Public Class J07016F画
         End If
 
         J001611.Text = StrConv(J001611.Text, VbStrConv.Narrow)
-        If IsNumeric(J001611.Text) = False Then
+        If Decimal.TryParse(J001611.Text, Nothing) = False Then
             J001611.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -788,7 +788,7 @@ Partial Public Class J07016F画
         ' Suffix 12 group. A value already shown as "1,234" from an earlier pass passes again here
         ' and keeps its form.
         J001112.Text = StrConv(J001112.Text, VbStrConv.Narrow)
-        If IsNumeric(J001112.Text) = False Then
+        If Decimal.TryParse(J001112.Text, Nothing) = False Then
             J001112.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -799,7 +799,7 @@ Partial Public Class J07016F画
         End If
 
         J001212.Text = StrConv(J001212.Text, VbStrConv.Narrow)
-        If IsNumeric(J001212.Text) = False Then
+        If Decimal.TryParse(J001212.Text, Nothing) = False Then
             J001212.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -810,7 +810,7 @@ Partial Public Class J07016F画
         End If
 
         J016112.Text = StrConv(J016112.Text, VbStrConv.Narrow)
-        If IsNumeric(J016112.Text) = False Then
+        If Decimal.TryParse(J016112.Text, Nothing) = False Then
             J016112.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -821,7 +821,7 @@ Partial Public Class J07016F画
         End If
 
         J001412.Text = StrConv(J001412.Text, VbStrConv.Narrow)
-        If IsNumeric(J001412.Text) = False Then
+        If Decimal.TryParse(J001412.Text, Nothing) = False Then
             J001412.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -832,7 +832,7 @@ Partial Public Class J07016F画
         End If
 
         J001512.Text = StrConv(J001512.Text, VbStrConv.Narrow)
-        If IsNumeric(J001512.Text) = False Then
+        If Decimal.TryParse(J001512.Text, Nothing) = False Then
             J001512.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -843,7 +843,7 @@ Partial Public Class J07016F画
         End If
 
         J001612.Text = StrConv(J001612.Text, VbStrConv.Narrow)
-        If IsNumeric(J001612.Text) = False Then
+        If Decimal.TryParse(J001612.Text, Nothing) = False Then
             J001612.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -855,7 +855,7 @@ Partial Public Class J07016F画
 
         ' Suffix 13 group, same six-box pattern and check order.
         J001113.Text = StrConv(J001113.Text, VbStrConv.Narrow)
-        If IsNumeric(J001113.Text) = False Then
+        If Decimal.TryParse(J001113.Text, Nothing) = False Then
             J001113.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -866,7 +866,7 @@ Partial Public Class J07016F画
         End If
 
         J001213.Text = StrConv(J001213.Text, VbStrConv.Narrow)
-        If IsNumeric(J001213.Text) = False Then
+        If Decimal.TryParse(J001213.Text, Nothing) = False Then
             J001213.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -877,7 +877,7 @@ Partial Public Class J07016F画
         End If
 
         J016113.Text = StrConv(J016113.Text, VbStrConv.Narrow)
-        If IsNumeric(J016113.Text) = False Then
+        If Decimal.TryParse(J016113.Text, Nothing) = False Then
             J016113.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -888,7 +888,7 @@ Partial Public Class J07016F画
         End If
 
         J001413.Text = StrConv(J001413.Text, VbStrConv.Narrow)
-        If IsNumeric(J001413.Text) = False Then
+        If Decimal.TryParse(J001413.Text, Nothing) = False Then
             J001413.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -899,7 +899,7 @@ Partial Public Class J07016F画
         End If
 
         J001513.Text = StrConv(J001513.Text, VbStrConv.Narrow)
-        If IsNumeric(J001513.Text) = False Then
+        If Decimal.TryParse(J001513.Text, Nothing) = False Then
             J001513.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -910,7 +910,7 @@ Partial Public Class J07016F画
         End If
 
         J001613.Text = StrConv(J001613.Text, VbStrConv.Narrow)
-        If IsNumeric(J001613.Text) = False Then
+        If Decimal.TryParse(J001613.Text, Nothing) = False Then
             J001613.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -922,7 +922,7 @@ Partial Public Class J07016F画
 
         ' Suffix 14 group. A box holding only full-width digits passes here after narrowing.
         J001114.Text = StrConv(J001114.Text, VbStrConv.Narrow)
-        If IsNumeric(J001114.Text) = False Then
+        If Decimal.TryParse(J001114.Text, Nothing) = False Then
             J001114.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -933,7 +933,7 @@ Partial Public Class J07016F画
         End If
 
         J001214.Text = StrConv(J001214.Text, VbStrConv.Narrow)
-        If IsNumeric(J001214.Text) = False Then
+        If Decimal.TryParse(J001214.Text, Nothing) = False Then
             J001214.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -944,7 +944,7 @@ Partial Public Class J07016F画
         End If
 
         J016114.Text = StrConv(J016114.Text, VbStrConv.Narrow)
-        If IsNumeric(J016114.Text) = False Then
+        If Decimal.TryParse(J016114.Text, Nothing) = False Then
             J016114.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -955,7 +955,7 @@ Partial Public Class J07016F画
         End If
 
         J001414.Text = StrConv(J001414.Text, VbStrConv.Narrow)
-        If IsNumeric(J001414.Text) = False Then
+        If Decimal.TryParse(J001414.Text, Nothing) = False Then
             J001414.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -966,7 +966,7 @@ Partial Public Class J07016F画
         End If
 
         J001514.Text = StrConv(J001514.Text, VbStrConv.Narrow)
-        If IsNumeric(J001514.Text) = False Then
+        If Decimal.TryParse(J001514.Text, Nothing) = False Then
             J001514.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -977,7 +977,7 @@ Partial Public Class J07016F画
         End If
 
         J001614.Text = StrConv(J001614.Text, VbStrConv.Narrow)
-        If IsNumeric(J001614.Text) = False Then
+        If Decimal.TryParse(J001614.Text, Nothing) = False Then
             J001614.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -990,7 +990,7 @@ Partial Public Class J07016F画
         ' Suffix 15 group. The halfway point of the six-box groups. Focus lands here only if the
         ' first fourteen groups passed.
         J001115.Text = StrConv(J001115.Text, VbStrConv.Narrow)
-        If IsNumeric(J001115.Text) = False Then
+        If Decimal.TryParse(J001115.Text, Nothing) = False Then
             J001115.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1001,7 +1001,7 @@ Partial Public Class J07016F画
         End If
 
         J001215.Text = StrConv(J001215.Text, VbStrConv.Narrow)
-        If IsNumeric(J001215.Text) = False Then
+        If Decimal.TryParse(J001215.Text, Nothing) = False Then
             J001215.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1012,7 +1012,7 @@ Partial Public Class J07016F画
         End If
 
         J016115.Text = StrConv(J016115.Text, VbStrConv.Narrow)
-        If IsNumeric(J016115.Text) = False Then
+        If Decimal.TryParse(J016115.Text, Nothing) = False Then
             J016115.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1023,7 +1023,7 @@ Partial Public Class J07016F画
         End If
 
         J001415.Text = StrConv(J001415.Text, VbStrConv.Narrow)
-        If IsNumeric(J001415.Text) = False Then
+        If Decimal.TryParse(J001415.Text, Nothing) = False Then
             J001415.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1034,7 +1034,7 @@ Partial Public Class J07016F画
         End If
 
         J001515.Text = StrConv(J001515.Text, VbStrConv.Narrow)
-        If IsNumeric(J001515.Text) = False Then
+        If Decimal.TryParse(J001515.Text, Nothing) = False Then
             J001515.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1045,7 +1045,7 @@ Partial Public Class J07016F画
         End If
 
         J001615.Text = StrConv(J001615.Text, VbStrConv.Narrow)
-        If IsNumeric(J001615.Text) = False Then
+        If Decimal.TryParse(J001615.Text, Nothing) = False Then
             J001615.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1057,7 +1057,7 @@ Partial Public Class J07016F画
 
         ' Suffix 16 group, six boxes, same steps as suffix 01.
         J001116.Text = StrConv(J001116.Text, VbStrConv.Narrow)
-        If IsNumeric(J001116.Text) = False Then
+        If Decimal.TryParse(J001116.Text, Nothing) = False Then
             J001116.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1068,7 +1068,7 @@ Partial Public Class J07016F画
         End If
 
         J001216.Text = StrConv(J001216.Text, VbStrConv.Narrow)
-        If IsNumeric(J001216.Text) = False Then
+        If Decimal.TryParse(J001216.Text, Nothing) = False Then
             J001216.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1079,7 +1079,7 @@ Partial Public Class J07016F画
         End If
 
         J016116.Text = StrConv(J016116.Text, VbStrConv.Narrow)
-        If IsNumeric(J016116.Text) = False Then
+        If Decimal.TryParse(J016116.Text, Nothing) = False Then
             J016116.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1090,7 +1090,7 @@ Partial Public Class J07016F画
         End If
 
         J001416.Text = StrConv(J001416.Text, VbStrConv.Narrow)
-        If IsNumeric(J001416.Text) = False Then
+        If Decimal.TryParse(J001416.Text, Nothing) = False Then
             J001416.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1101,7 +1101,7 @@ Partial Public Class J07016F画
         End If
 
         J001516.Text = StrConv(J001516.Text, VbStrConv.Narrow)
-        If IsNumeric(J001516.Text) = False Then
+        If Decimal.TryParse(J001516.Text, Nothing) = False Then
             J001516.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1112,7 +1112,7 @@ Partial Public Class J07016F画
         End If
 
         J001616.Text = StrConv(J001616.Text, VbStrConv.Narrow)
-        If IsNumeric(J001616.Text) = False Then
+        If Decimal.TryParse(J001616.Text, Nothing) = False Then
             J001616.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1125,7 +1125,7 @@ Partial Public Class J07016F画
         ' Suffix 17 group. Any fraction typed here is rounded away in the displayed text when the
         ' box passes.
         J001117.Text = StrConv(J001117.Text, VbStrConv.Narrow)
-        If IsNumeric(J001117.Text) = False Then
+        If Decimal.TryParse(J001117.Text, Nothing) = False Then
             J001117.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1136,7 +1136,7 @@ Partial Public Class J07016F画
         End If
 
         J001217.Text = StrConv(J001217.Text, VbStrConv.Narrow)
-        If IsNumeric(J001217.Text) = False Then
+        If Decimal.TryParse(J001217.Text, Nothing) = False Then
             J001217.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1147,7 +1147,7 @@ Partial Public Class J07016F画
         End If
 
         J016117.Text = StrConv(J016117.Text, VbStrConv.Narrow)
-        If IsNumeric(J016117.Text) = False Then
+        If Decimal.TryParse(J016117.Text, Nothing) = False Then
             J016117.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1158,7 +1158,7 @@ Partial Public Class J07016F画
         End If
 
         J001417.Text = StrConv(J001417.Text, VbStrConv.Narrow)
-        If IsNumeric(J001417.Text) = False Then
+        If Decimal.TryParse(J001417.Text, Nothing) = False Then
             J001417.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1169,7 +1169,7 @@ Partial Public Class J07016F画
         End If
 
         J001517.Text = StrConv(J001517.Text, VbStrConv.Narrow)
-        If IsNumeric(J001517.Text) = False Then
+        If Decimal.TryParse(J001517.Text, Nothing) = False Then
             J001517.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1180,7 +1180,7 @@ Partial Public Class J07016F画
         End If
 
         J001617.Text = StrConv(J001617.Text, VbStrConv.Narrow)
-        If IsNumeric(J001617.Text) = False Then
+        If Decimal.TryParse(J001617.Text, Nothing) = False Then
             J001617.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1192,7 +1192,7 @@ Partial Public Class J07016F画
 
         ' Suffix 18 group, checked J001118, J001218, J016118, J001418, J001518, J001618.
         J001118.Text = StrConv(J001118.Text, VbStrConv.Narrow)
-        If IsNumeric(J001118.Text) = False Then
+        If Decimal.TryParse(J001118.Text, Nothing) = False Then
             J001118.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1203,7 +1203,7 @@ Partial Public Class J07016F画
         End If
 
         J001218.Text = StrConv(J001218.Text, VbStrConv.Narrow)
-        If IsNumeric(J001218.Text) = False Then
+        If Decimal.TryParse(J001218.Text, Nothing) = False Then
             J001218.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1214,7 +1214,7 @@ Partial Public Class J07016F画
         End If
 
         J016118.Text = StrConv(J016118.Text, VbStrConv.Narrow)
-        If IsNumeric(J016118.Text) = False Then
+        If Decimal.TryParse(J016118.Text, Nothing) = False Then
             J016118.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1225,7 +1225,7 @@ Partial Public Class J07016F画
         End If
 
         J001418.Text = StrConv(J001418.Text, VbStrConv.Narrow)
-        If IsNumeric(J001418.Text) = False Then
+        If Decimal.TryParse(J001418.Text, Nothing) = False Then
             J001418.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1236,7 +1236,7 @@ Partial Public Class J07016F画
         End If
 
         J001518.Text = StrConv(J001518.Text, VbStrConv.Narrow)
-        If IsNumeric(J001518.Text) = False Then
+        If Decimal.TryParse(J001518.Text, Nothing) = False Then
             J001518.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1247,7 +1247,7 @@ Partial Public Class J07016F画
         End If
 
         J001618.Text = StrConv(J001618.Text, VbStrConv.Narrow)
-        If IsNumeric(J001618.Text) = False Then
+        If Decimal.TryParse(J001618.Text, Nothing) = False Then
             J001618.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1260,7 +1260,7 @@ Partial Public Class J07016F画
         ' Suffix 19 group. A bad box here becomes "0" whether or not it is the one that receives
         ' focus.
         J001119.Text = StrConv(J001119.Text, VbStrConv.Narrow)
-        If IsNumeric(J001119.Text) = False Then
+        If Decimal.TryParse(J001119.Text, Nothing) = False Then
             J001119.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1271,7 +1271,7 @@ Partial Public Class J07016F画
         End If
 
         J001219.Text = StrConv(J001219.Text, VbStrConv.Narrow)
-        If IsNumeric(J001219.Text) = False Then
+        If Decimal.TryParse(J001219.Text, Nothing) = False Then
             J001219.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1282,7 +1282,7 @@ Partial Public Class J07016F画
         End If
 
         J016119.Text = StrConv(J016119.Text, VbStrConv.Narrow)
-        If IsNumeric(J016119.Text) = False Then
+        If Decimal.TryParse(J016119.Text, Nothing) = False Then
             J016119.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1293,7 +1293,7 @@ Partial Public Class J07016F画
         End If
 
         J001419.Text = StrConv(J001419.Text, VbStrConv.Narrow)
-        If IsNumeric(J001419.Text) = False Then
+        If Decimal.TryParse(J001419.Text, Nothing) = False Then
             J001419.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1304,7 +1304,7 @@ Partial Public Class J07016F画
         End If
 
         J001519.Text = StrConv(J001519.Text, VbStrConv.Narrow)
-        If IsNumeric(J001519.Text) = False Then
+        If Decimal.TryParse(J001519.Text, Nothing) = False Then
             J001519.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1315,7 +1315,7 @@ Partial Public Class J07016F画
         End If
 
         J001619.Text = StrConv(J001619.Text, VbStrConv.Narrow)
-        If IsNumeric(J001619.Text) = False Then
+        If Decimal.TryParse(J001619.Text, Nothing) = False Then
             J001619.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1327,7 +1327,7 @@ Partial Public Class J07016F画
 
         ' Suffix 20 group, same six-box sequence.
         J001120.Text = StrConv(J001120.Text, VbStrConv.Narrow)
-        If IsNumeric(J001120.Text) = False Then
+        If Decimal.TryParse(J001120.Text, Nothing) = False Then
             J001120.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1338,7 +1338,7 @@ Partial Public Class J07016F画
         End If
 
         J001220.Text = StrConv(J001220.Text, VbStrConv.Narrow)
-        If IsNumeric(J001220.Text) = False Then
+        If Decimal.TryParse(J001220.Text, Nothing) = False Then
             J001220.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1349,7 +1349,7 @@ Partial Public Class J07016F画
         End If
 
         J016120.Text = StrConv(J016120.Text, VbStrConv.Narrow)
-        If IsNumeric(J016120.Text) = False Then
+        If Decimal.TryParse(J016120.Text, Nothing) = False Then
             J016120.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1360,7 +1360,7 @@ Partial Public Class J07016F画
         End If
 
         J001420.Text = StrConv(J001420.Text, VbStrConv.Narrow)
-        If IsNumeric(J001420.Text) = False Then
+        If Decimal.TryParse(J001420.Text, Nothing) = False Then
             J001420.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1371,7 +1371,7 @@ Partial Public Class J07016F画
         End If
 
         J001520.Text = StrConv(J001520.Text, VbStrConv.Narrow)
-        If IsNumeric(J001520.Text) = False Then
+        If Decimal.TryParse(J001520.Text, Nothing) = False Then
             J001520.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1382,7 +1382,7 @@ Partial Public Class J07016F画
         End If
 
         J001620.Text = StrConv(J001620.Text, VbStrConv.Narrow)
-        If IsNumeric(J001620.Text) = False Then
+        If Decimal.TryParse(J001620.Text, Nothing) = False Then
             J001620.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1395,7 +1395,7 @@ Partial Public Class J07016F画
         ' Suffix 21 group. Its boxes are behind all one hundred and twenty earlier boxes in focus
         ' priority.
         J001121.Text = StrConv(J001121.Text, VbStrConv.Narrow)
-        If IsNumeric(J001121.Text) = False Then
+        If Decimal.TryParse(J001121.Text, Nothing) = False Then
             J001121.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1406,7 +1406,7 @@ Partial Public Class J07016F画
         End If
 
         J001221.Text = StrConv(J001221.Text, VbStrConv.Narrow)
-        If IsNumeric(J001221.Text) = False Then
+        If Decimal.TryParse(J001221.Text, Nothing) = False Then
             J001221.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1417,7 +1417,7 @@ Partial Public Class J07016F画
         End If
 
         J016121.Text = StrConv(J016121.Text, VbStrConv.Narrow)
-        If IsNumeric(J016121.Text) = False Then
+        If Decimal.TryParse(J016121.Text, Nothing) = False Then
             J016121.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1428,7 +1428,7 @@ Partial Public Class J07016F画
         End If
 
         J001421.Text = StrConv(J001421.Text, VbStrConv.Narrow)
-        If IsNumeric(J001421.Text) = False Then
+        If Decimal.TryParse(J001421.Text, Nothing) = False Then
             J001421.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1439,7 +1439,7 @@ Partial Public Class J07016F画
         End If
 
         J001521.Text = StrConv(J001521.Text, VbStrConv.Narrow)
-        If IsNumeric(J001521.Text) = False Then
+        If Decimal.TryParse(J001521.Text, Nothing) = False Then
             J001521.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1450,7 +1450,7 @@ Partial Public Class J07016F画
         End If
 
         J001621.Text = StrConv(J001621.Text, VbStrConv.Narrow)
-        If IsNumeric(J001621.Text) = False Then
+        If Decimal.TryParse(J001621.Text, Nothing) = False Then
             J001621.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1462,7 +1462,7 @@ Partial Public Class J07016F画
 
         ' Suffix 22 group, same check order, J0161 box third.
         J001122.Text = StrConv(J001122.Text, VbStrConv.Narrow)
-        If IsNumeric(J001122.Text) = False Then
+        If Decimal.TryParse(J001122.Text, Nothing) = False Then
             J001122.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1473,7 +1473,7 @@ Partial Public Class J07016F画
         End If
 
         J001222.Text = StrConv(J001222.Text, VbStrConv.Narrow)
-        If IsNumeric(J001222.Text) = False Then
+        If Decimal.TryParse(J001222.Text, Nothing) = False Then
             J001222.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1484,7 +1484,7 @@ Partial Public Class J07016F画
         End If
 
         J016122.Text = StrConv(J016122.Text, VbStrConv.Narrow)
-        If IsNumeric(J016122.Text) = False Then
+        If Decimal.TryParse(J016122.Text, Nothing) = False Then
             J016122.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1495,7 +1495,7 @@ Partial Public Class J07016F画
         End If
 
         J001422.Text = StrConv(J001422.Text, VbStrConv.Narrow)
-        If IsNumeric(J001422.Text) = False Then
+        If Decimal.TryParse(J001422.Text, Nothing) = False Then
             J001422.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1506,7 +1506,7 @@ Partial Public Class J07016F画
         End If
 
         J001522.Text = StrConv(J001522.Text, VbStrConv.Narrow)
-        If IsNumeric(J001522.Text) = False Then
+        If Decimal.TryParse(J001522.Text, Nothing) = False Then
             J001522.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1517,7 +1517,7 @@ Partial Public Class J07016F画
         End If
 
         J001622.Text = StrConv(J001622.Text, VbStrConv.Narrow)
-        If IsNumeric(J001622.Text) = False Then
+        If Decimal.TryParse(J001622.Text, Nothing) = False Then
             J001622.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1530,7 +1530,7 @@ Partial Public Class J07016F画
         ' Suffix 23 group. A blank J016123 or J001623 is treated the same as any other blank and
         ' reset to "0".
         J001123.Text = StrConv(J001123.Text, VbStrConv.Narrow)
-        If IsNumeric(J001123.Text) = False Then
+        If Decimal.TryParse(J001123.Text, Nothing) = False Then
             J001123.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1541,7 +1541,7 @@ Partial Public Class J07016F画
         End If
 
         J001223.Text = StrConv(J001223.Text, VbStrConv.Narrow)
-        If IsNumeric(J001223.Text) = False Then
+        If Decimal.TryParse(J001223.Text, Nothing) = False Then
             J001223.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1552,7 +1552,7 @@ Partial Public Class J07016F画
         End If
 
         J016123.Text = StrConv(J016123.Text, VbStrConv.Narrow)
-        If IsNumeric(J016123.Text) = False Then
+        If Decimal.TryParse(J016123.Text, Nothing) = False Then
             J016123.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1563,7 +1563,7 @@ Partial Public Class J07016F画
         End If
 
         J001423.Text = StrConv(J001423.Text, VbStrConv.Narrow)
-        If IsNumeric(J001423.Text) = False Then
+        If Decimal.TryParse(J001423.Text, Nothing) = False Then
             J001423.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1574,7 +1574,7 @@ Partial Public Class J07016F画
         End If
 
         J001523.Text = StrConv(J001523.Text, VbStrConv.Narrow)
-        If IsNumeric(J001523.Text) = False Then
+        If Decimal.TryParse(J001523.Text, Nothing) = False Then
             J001523.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1585,7 +1585,7 @@ Partial Public Class J07016F画
         End If
 
         J001623.Text = StrConv(J001623.Text, VbStrConv.Narrow)
-        If IsNumeric(J001623.Text) = False Then
+        If Decimal.TryParse(J001623.Text, Nothing) = False Then
             J001623.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1597,7 +1597,7 @@ Partial Public Class J07016F画
 
         ' Suffix 24 group, six boxes, normalised in the usual way.
         J001124.Text = StrConv(J001124.Text, VbStrConv.Narrow)
-        If IsNumeric(J001124.Text) = False Then
+        If Decimal.TryParse(J001124.Text, Nothing) = False Then
             J001124.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1608,7 +1608,7 @@ Partial Public Class J07016F画
         End If
 
         J001224.Text = StrConv(J001224.Text, VbStrConv.Narrow)
-        If IsNumeric(J001224.Text) = False Then
+        If Decimal.TryParse(J001224.Text, Nothing) = False Then
             J001224.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1619,7 +1619,7 @@ Partial Public Class J07016F画
         End If
 
         J016124.Text = StrConv(J016124.Text, VbStrConv.Narrow)
-        If IsNumeric(J016124.Text) = False Then
+        If Decimal.TryParse(J016124.Text, Nothing) = False Then
             J016124.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1630,7 +1630,7 @@ Partial Public Class J07016F画
         End If
 
         J001424.Text = StrConv(J001424.Text, VbStrConv.Narrow)
-        If IsNumeric(J001424.Text) = False Then
+        If Decimal.TryParse(J001424.Text, Nothing) = False Then
             J001424.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1641,7 +1641,7 @@ Partial Public Class J07016F画
         End If
 
         J001524.Text = StrConv(J001524.Text, VbStrConv.Narrow)
-        If IsNumeric(J001524.Text) = False Then
+        If Decimal.TryParse(J001524.Text, Nothing) = False Then
             J001524.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1652,7 +1652,7 @@ Partial Public Class J07016F画
         End If
 
         J001624.Text = StrConv(J001624.Text, VbStrConv.Narrow)
-        If IsNumeric(J001624.Text) = False Then
+        If Decimal.TryParse(J001624.Text, Nothing) = False Then
             J001624.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1665,7 +1665,7 @@ Partial Public Class J07016F画
         ' Suffix 25 group. Each passing value is rewritten, so a value typed without separators
         ' comes back grouped.
         J001125.Text = StrConv(J001125.Text, VbStrConv.Narrow)
-        If IsNumeric(J001125.Text) = False Then
+        If Decimal.TryParse(J001125.Text, Nothing) = False Then
             J001125.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1676,7 +1676,7 @@ Partial Public Class J07016F画
         End If
 
         J001225.Text = StrConv(J001225.Text, VbStrConv.Narrow)
-        If IsNumeric(J001225.Text) = False Then
+        If Decimal.TryParse(J001225.Text, Nothing) = False Then
             J001225.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1687,7 +1687,7 @@ Partial Public Class J07016F画
         End If
 
         J016125.Text = StrConv(J016125.Text, VbStrConv.Narrow)
-        If IsNumeric(J016125.Text) = False Then
+        If Decimal.TryParse(J016125.Text, Nothing) = False Then
             J016125.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1698,7 +1698,7 @@ Partial Public Class J07016F画
         End If
 
         J001425.Text = StrConv(J001425.Text, VbStrConv.Narrow)
-        If IsNumeric(J001425.Text) = False Then
+        If Decimal.TryParse(J001425.Text, Nothing) = False Then
             J001425.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1709,7 +1709,7 @@ Partial Public Class J07016F画
         End If
 
         J001525.Text = StrConv(J001525.Text, VbStrConv.Narrow)
-        If IsNumeric(J001525.Text) = False Then
+        If Decimal.TryParse(J001525.Text, Nothing) = False Then
             J001525.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1720,7 +1720,7 @@ Partial Public Class J07016F画
         End If
 
         J001625.Text = StrConv(J001625.Text, VbStrConv.Narrow)
-        If IsNumeric(J001625.Text) = False Then
+        If Decimal.TryParse(J001625.Text, Nothing) = False Then
             J001625.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1732,7 +1732,7 @@ Partial Public Class J07016F画
 
         ' Suffix 26 group, same six steps per box.
         J001126.Text = StrConv(J001126.Text, VbStrConv.Narrow)
-        If IsNumeric(J001126.Text) = False Then
+        If Decimal.TryParse(J001126.Text, Nothing) = False Then
             J001126.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1743,7 +1743,7 @@ Partial Public Class J07016F画
         End If
 
         J001226.Text = StrConv(J001226.Text, VbStrConv.Narrow)
-        If IsNumeric(J001226.Text) = False Then
+        If Decimal.TryParse(J001226.Text, Nothing) = False Then
             J001226.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1754,7 +1754,7 @@ Partial Public Class J07016F画
         End If
 
         J016126.Text = StrConv(J016126.Text, VbStrConv.Narrow)
-        If IsNumeric(J016126.Text) = False Then
+        If Decimal.TryParse(J016126.Text, Nothing) = False Then
             J016126.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1765,7 +1765,7 @@ Partial Public Class J07016F画
         End If
 
         J001426.Text = StrConv(J001426.Text, VbStrConv.Narrow)
-        If IsNumeric(J001426.Text) = False Then
+        If Decimal.TryParse(J001426.Text, Nothing) = False Then
             J001426.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1776,7 +1776,7 @@ Partial Public Class J07016F画
         End If
 
         J001526.Text = StrConv(J001526.Text, VbStrConv.Narrow)
-        If IsNumeric(J001526.Text) = False Then
+        If Decimal.TryParse(J001526.Text, Nothing) = False Then
             J001526.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1787,7 +1787,7 @@ Partial Public Class J07016F画
         End If
 
         J001626.Text = StrConv(J001626.Text, VbStrConv.Narrow)
-        If IsNumeric(J001626.Text) = False Then
+        If Decimal.TryParse(J001626.Text, Nothing) = False Then
             J001626.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1799,7 +1799,7 @@ Partial Public Class J07016F画
 
         ' Suffix 27 group. The first failure here is kept only when no earlier box failed.
         J001127.Text = StrConv(J001127.Text, VbStrConv.Narrow)
-        If IsNumeric(J001127.Text) = False Then
+        If Decimal.TryParse(J001127.Text, Nothing) = False Then
             J001127.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1810,7 +1810,7 @@ Partial Public Class J07016F画
         End If
 
         J001227.Text = StrConv(J001227.Text, VbStrConv.Narrow)
-        If IsNumeric(J001227.Text) = False Then
+        If Decimal.TryParse(J001227.Text, Nothing) = False Then
             J001227.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1821,7 +1821,7 @@ Partial Public Class J07016F画
         End If
 
         J016127.Text = StrConv(J016127.Text, VbStrConv.Narrow)
-        If IsNumeric(J016127.Text) = False Then
+        If Decimal.TryParse(J016127.Text, Nothing) = False Then
             J016127.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1832,7 +1832,7 @@ Partial Public Class J07016F画
         End If
 
         J001427.Text = StrConv(J001427.Text, VbStrConv.Narrow)
-        If IsNumeric(J001427.Text) = False Then
+        If Decimal.TryParse(J001427.Text, Nothing) = False Then
             J001427.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1843,7 +1843,7 @@ Partial Public Class J07016F画
         End If
 
         J001527.Text = StrConv(J001527.Text, VbStrConv.Narrow)
-        If IsNumeric(J001527.Text) = False Then
+        If Decimal.TryParse(J001527.Text, Nothing) = False Then
             J001527.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1854,7 +1854,7 @@ Partial Public Class J07016F画
         End If
 
         J001627.Text = StrConv(J001627.Text, VbStrConv.Narrow)
-        If IsNumeric(J001627.Text) = False Then
+        If Decimal.TryParse(J001627.Text, Nothing) = False Then
             J001627.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1866,7 +1866,7 @@ Partial Public Class J07016F画
 
         ' Suffix 28 group, checked in the order J0011, J0012, J0161, J0014, J0015, J0016.
         J001128.Text = StrConv(J001128.Text, VbStrConv.Narrow)
-        If IsNumeric(J001128.Text) = False Then
+        If Decimal.TryParse(J001128.Text, Nothing) = False Then
             J001128.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1877,7 +1877,7 @@ Partial Public Class J07016F画
         End If
 
         J001228.Text = StrConv(J001228.Text, VbStrConv.Narrow)
-        If IsNumeric(J001228.Text) = False Then
+        If Decimal.TryParse(J001228.Text, Nothing) = False Then
             J001228.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1888,7 +1888,7 @@ Partial Public Class J07016F画
         End If
 
         J016128.Text = StrConv(J016128.Text, VbStrConv.Narrow)
-        If IsNumeric(J016128.Text) = False Then
+        If Decimal.TryParse(J016128.Text, Nothing) = False Then
             J016128.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1899,7 +1899,7 @@ Partial Public Class J07016F画
         End If
 
         J001428.Text = StrConv(J001428.Text, VbStrConv.Narrow)
-        If IsNumeric(J001428.Text) = False Then
+        If Decimal.TryParse(J001428.Text, Nothing) = False Then
             J001428.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1910,7 +1910,7 @@ Partial Public Class J07016F画
         End If
 
         J001528.Text = StrConv(J001528.Text, VbStrConv.Narrow)
-        If IsNumeric(J001528.Text) = False Then
+        If Decimal.TryParse(J001528.Text, Nothing) = False Then
             J001528.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1921,7 +1921,7 @@ Partial Public Class J07016F画
         End If
 
         J001628.Text = StrConv(J001628.Text, VbStrConv.Narrow)
-        If IsNumeric(J001628.Text) = False Then
+        If Decimal.TryParse(J001628.Text, Nothing) = False Then
             J001628.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1933,7 +1933,7 @@ Partial Public Class J07016F画
 
         ' Suffix 29 group, same pattern.
         J001129.Text = StrConv(J001129.Text, VbStrConv.Narrow)
-        If IsNumeric(J001129.Text) = False Then
+        If Decimal.TryParse(J001129.Text, Nothing) = False Then
             J001129.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1944,7 +1944,7 @@ Partial Public Class J07016F画
         End If
 
         J001229.Text = StrConv(J001229.Text, VbStrConv.Narrow)
-        If IsNumeric(J001229.Text) = False Then
+        If Decimal.TryParse(J001229.Text, Nothing) = False Then
             J001229.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1955,7 +1955,7 @@ Partial Public Class J07016F画
         End If
 
         J016129.Text = StrConv(J016129.Text, VbStrConv.Narrow)
-        If IsNumeric(J016129.Text) = False Then
+        If Decimal.TryParse(J016129.Text, Nothing) = False Then
             J016129.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1966,7 +1966,7 @@ Partial Public Class J07016F画
         End If
 
         J001429.Text = StrConv(J001429.Text, VbStrConv.Narrow)
-        If IsNumeric(J001429.Text) = False Then
+        If Decimal.TryParse(J001429.Text, Nothing) = False Then
             J001429.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1977,7 +1977,7 @@ Partial Public Class J07016F画
         End If
 
         J001529.Text = StrConv(J001529.Text, VbStrConv.Narrow)
-        If IsNumeric(J001529.Text) = False Then
+        If Decimal.TryParse(J001529.Text, Nothing) = False Then
             J001529.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -1988,7 +1988,7 @@ Partial Public Class J07016F画
         End If
 
         J001629.Text = StrConv(J001629.Text, VbStrConv.Narrow)
-        If IsNumeric(J001629.Text) = False Then
+        If Decimal.TryParse(J001629.Text, Nothing) = False Then
             J001629.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2001,7 +2001,7 @@ Partial Public Class J07016F画
         ' Suffix 30 group. This is the last group that includes J0161 and J0016 boxes. J016130 and
         ' J001630 are the last six-box entries in this method.
         J001130.Text = StrConv(J001130.Text, VbStrConv.Narrow)
-        If IsNumeric(J001130.Text) = False Then
+        If Decimal.TryParse(J001130.Text, Nothing) = False Then
             J001130.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2012,7 +2012,7 @@ Partial Public Class J07016F画
         End If
 
         J001230.Text = StrConv(J001230.Text, VbStrConv.Narrow)
-        If IsNumeric(J001230.Text) = False Then
+        If Decimal.TryParse(J001230.Text, Nothing) = False Then
             J001230.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2023,7 +2023,7 @@ Partial Public Class J07016F画
         End If
 
         J016130.Text = StrConv(J016130.Text, VbStrConv.Narrow)
-        If IsNumeric(J016130.Text) = False Then
+        If Decimal.TryParse(J016130.Text, Nothing) = False Then
             J016130.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2034,7 +2034,7 @@ Partial Public Class J07016F画
         End If
 
         J001430.Text = StrConv(J001430.Text, VbStrConv.Narrow)
-        If IsNumeric(J001430.Text) = False Then
+        If Decimal.TryParse(J001430.Text, Nothing) = False Then
             J001430.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2045,7 +2045,7 @@ Partial Public Class J07016F画
         End If
 
         J001530.Text = StrConv(J001530.Text, VbStrConv.Narrow)
-        If IsNumeric(J001530.Text) = False Then
+        If Decimal.TryParse(J001530.Text, Nothing) = False Then
             J001530.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2056,7 +2056,7 @@ Partial Public Class J07016F画
         End If
 
         J001630.Text = StrConv(J001630.Text, VbStrConv.Narrow)
-        If IsNumeric(J001630.Text) = False Then
+        If Decimal.TryParse(J001630.Text, Nothing) = False Then
             J001630.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2070,7 +2070,7 @@ Partial Public Class J07016F画
         ' J0015. No J0161 or J0016 box with suffix 31 or higher is checked or reformatted by this
         ' method.
         J001131.Text = StrConv(J001131.Text, VbStrConv.Narrow)
-        If IsNumeric(J001131.Text) = False Then
+        If Decimal.TryParse(J001131.Text, Nothing) = False Then
             J001131.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2081,7 +2081,7 @@ Partial Public Class J07016F画
         End If
 
         J001231.Text = StrConv(J001231.Text, VbStrConv.Narrow)
-        If IsNumeric(J001231.Text) = False Then
+        If Decimal.TryParse(J001231.Text, Nothing) = False Then
             J001231.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2092,7 +2092,7 @@ Partial Public Class J07016F画
         End If
 
         J001431.Text = StrConv(J001431.Text, VbStrConv.Narrow)
-        If IsNumeric(J001431.Text) = False Then
+        If Decimal.TryParse(J001431.Text, Nothing) = False Then
             J001431.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2103,7 +2103,7 @@ Partial Public Class J07016F画
         End If
 
         J001531.Text = StrConv(J001531.Text, VbStrConv.Narrow)
-        If IsNumeric(J001531.Text) = False Then
+        If Decimal.TryParse(J001531.Text, Nothing) = False Then
             J001531.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2115,7 +2115,7 @@ Partial Public Class J07016F画
 
         ' Suffix 32 group, four boxes in the order J001132, J001232, J001432, J001532.
         J001132.Text = StrConv(J001132.Text, VbStrConv.Narrow)
-        If IsNumeric(J001132.Text) = False Then
+        If Decimal.TryParse(J001132.Text, Nothing) = False Then
             J001132.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2126,7 +2126,7 @@ Partial Public Class J07016F画
         End If
 
         J001232.Text = StrConv(J001232.Text, VbStrConv.Narrow)
-        If IsNumeric(J001232.Text) = False Then
+        If Decimal.TryParse(J001232.Text, Nothing) = False Then
             J001232.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2137,7 +2137,7 @@ Partial Public Class J07016F画
         End If
 
         J001432.Text = StrConv(J001432.Text, VbStrConv.Narrow)
-        If IsNumeric(J001432.Text) = False Then
+        If Decimal.TryParse(J001432.Text, Nothing) = False Then
             J001432.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2148,7 +2148,7 @@ Partial Public Class J07016F画
         End If
 
         J001532.Text = StrConv(J001532.Text, VbStrConv.Narrow)
-        If IsNumeric(J001532.Text) = False Then
+        If Decimal.TryParse(J001532.Text, Nothing) = False Then
             J001532.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2160,7 +2160,7 @@ Partial Public Class J07016F画
 
         ' Suffix 33 group, same four-box pattern.
         J001133.Text = StrConv(J001133.Text, VbStrConv.Narrow)
-        If IsNumeric(J001133.Text) = False Then
+        If Decimal.TryParse(J001133.Text, Nothing) = False Then
             J001133.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2171,7 +2171,7 @@ Partial Public Class J07016F画
         End If
 
         J001233.Text = StrConv(J001233.Text, VbStrConv.Narrow)
-        If IsNumeric(J001233.Text) = False Then
+        If Decimal.TryParse(J001233.Text, Nothing) = False Then
             J001233.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2182,7 +2182,7 @@ Partial Public Class J07016F画
         End If
 
         J001433.Text = StrConv(J001433.Text, VbStrConv.Narrow)
-        If IsNumeric(J001433.Text) = False Then
+        If Decimal.TryParse(J001433.Text, Nothing) = False Then
             J001433.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2193,7 +2193,7 @@ Partial Public Class J07016F画
         End If
 
         J001533.Text = StrConv(J001533.Text, VbStrConv.Narrow)
-        If IsNumeric(J001533.Text) = False Then
+        If Decimal.TryParse(J001533.Text, Nothing) = False Then
             J001533.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2206,7 +2206,7 @@ Partial Public Class J07016F画
         ' Suffix 34 group. Each box still goes through narrowing, the numeric test, and a reset or
         ' regrouping.
         J001134.Text = StrConv(J001134.Text, VbStrConv.Narrow)
-        If IsNumeric(J001134.Text) = False Then
+        If Decimal.TryParse(J001134.Text, Nothing) = False Then
             J001134.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2217,7 +2217,7 @@ Partial Public Class J07016F画
         End If
 
         J001234.Text = StrConv(J001234.Text, VbStrConv.Narrow)
-        If IsNumeric(J001234.Text) = False Then
+        If Decimal.TryParse(J001234.Text, Nothing) = False Then
             J001234.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2228,7 +2228,7 @@ Partial Public Class J07016F画
         End If
 
         J001434.Text = StrConv(J001434.Text, VbStrConv.Narrow)
-        If IsNumeric(J001434.Text) = False Then
+        If Decimal.TryParse(J001434.Text, Nothing) = False Then
             J001434.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2239,7 +2239,7 @@ Partial Public Class J07016F画
         End If
 
         J001534.Text = StrConv(J001534.Text, VbStrConv.Narrow)
-        If IsNumeric(J001534.Text) = False Then
+        If Decimal.TryParse(J001534.Text, Nothing) = False Then
             J001534.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2251,7 +2251,7 @@ Partial Public Class J07016F画
 
         ' Suffix 35 group, four boxes. Focus reaches them only when every earlier box passed.
         J001135.Text = StrConv(J001135.Text, VbStrConv.Narrow)
-        If IsNumeric(J001135.Text) = False Then
+        If Decimal.TryParse(J001135.Text, Nothing) = False Then
             J001135.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2262,7 +2262,7 @@ Partial Public Class J07016F画
         End If
 
         J001235.Text = StrConv(J001235.Text, VbStrConv.Narrow)
-        If IsNumeric(J001235.Text) = False Then
+        If Decimal.TryParse(J001235.Text, Nothing) = False Then
             J001235.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2273,7 +2273,7 @@ Partial Public Class J07016F画
         End If
 
         J001435.Text = StrConv(J001435.Text, VbStrConv.Narrow)
-        If IsNumeric(J001435.Text) = False Then
+        If Decimal.TryParse(J001435.Text, Nothing) = False Then
             J001435.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2284,7 +2284,7 @@ Partial Public Class J07016F画
         End If
 
         J001535.Text = StrConv(J001535.Text, VbStrConv.Narrow)
-        If IsNumeric(J001535.Text) = False Then
+        If Decimal.TryParse(J001535.Text, Nothing) = False Then
             J001535.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2296,7 +2296,7 @@ Partial Public Class J07016F画
 
         ' Suffix 36 group, same order: J0011, J0012, J0014, J0015.
         J001136.Text = StrConv(J001136.Text, VbStrConv.Narrow)
-        If IsNumeric(J001136.Text) = False Then
+        If Decimal.TryParse(J001136.Text, Nothing) = False Then
             J001136.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2307,7 +2307,7 @@ Partial Public Class J07016F画
         End If
 
         J001236.Text = StrConv(J001236.Text, VbStrConv.Narrow)
-        If IsNumeric(J001236.Text) = False Then
+        If Decimal.TryParse(J001236.Text, Nothing) = False Then
             J001236.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2318,7 +2318,7 @@ Partial Public Class J07016F画
         End If
 
         J001436.Text = StrConv(J001436.Text, VbStrConv.Narrow)
-        If IsNumeric(J001436.Text) = False Then
+        If Decimal.TryParse(J001436.Text, Nothing) = False Then
             J001436.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2329,7 +2329,7 @@ Partial Public Class J07016F画
         End If
 
         J001536.Text = StrConv(J001536.Text, VbStrConv.Narrow)
-        If IsNumeric(J001536.Text) = False Then
+        If Decimal.TryParse(J001536.Text, Nothing) = False Then
             J001536.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2341,7 +2341,7 @@ Partial Public Class J07016F画
 
         ' Suffix 37 group. Blank boxes are reset to "0" and flagged like any other non-number.
         J001137.Text = StrConv(J001137.Text, VbStrConv.Narrow)
-        If IsNumeric(J001137.Text) = False Then
+        If Decimal.TryParse(J001137.Text, Nothing) = False Then
             J001137.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2352,7 +2352,7 @@ Partial Public Class J07016F画
         End If
 
         J001237.Text = StrConv(J001237.Text, VbStrConv.Narrow)
-        If IsNumeric(J001237.Text) = False Then
+        If Decimal.TryParse(J001237.Text, Nothing) = False Then
             J001237.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2363,7 +2363,7 @@ Partial Public Class J07016F画
         End If
 
         J001437.Text = StrConv(J001437.Text, VbStrConv.Narrow)
-        If IsNumeric(J001437.Text) = False Then
+        If Decimal.TryParse(J001437.Text, Nothing) = False Then
             J001437.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2374,7 +2374,7 @@ Partial Public Class J07016F画
         End If
 
         J001537.Text = StrConv(J001537.Text, VbStrConv.Narrow)
-        If IsNumeric(J001537.Text) = False Then
+        If Decimal.TryParse(J001537.Text, Nothing) = False Then
             J001537.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2386,7 +2386,7 @@ Partial Public Class J07016F画
 
         ' Suffix 38 group, four boxes, same steps.
         J001138.Text = StrConv(J001138.Text, VbStrConv.Narrow)
-        If IsNumeric(J001138.Text) = False Then
+        If Decimal.TryParse(J001138.Text, Nothing) = False Then
             J001138.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2397,7 +2397,7 @@ Partial Public Class J07016F画
         End If
 
         J001238.Text = StrConv(J001238.Text, VbStrConv.Narrow)
-        If IsNumeric(J001238.Text) = False Then
+        If Decimal.TryParse(J001238.Text, Nothing) = False Then
             J001238.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2408,7 +2408,7 @@ Partial Public Class J07016F画
         End If
 
         J001438.Text = StrConv(J001438.Text, VbStrConv.Narrow)
-        If IsNumeric(J001438.Text) = False Then
+        If Decimal.TryParse(J001438.Text, Nothing) = False Then
             J001438.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2419,7 +2419,7 @@ Partial Public Class J07016F画
         End If
 
         J001538.Text = StrConv(J001538.Text, VbStrConv.Narrow)
-        If IsNumeric(J001538.Text) = False Then
+        If Decimal.TryParse(J001538.Text, Nothing) = False Then
             J001538.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2431,7 +2431,7 @@ Partial Public Class J07016F画
 
         ' Suffix 39 group. Earlier errors do not skip normalisation here.
         J001139.Text = StrConv(J001139.Text, VbStrConv.Narrow)
-        If IsNumeric(J001139.Text) = False Then
+        If Decimal.TryParse(J001139.Text, Nothing) = False Then
             J001139.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2442,7 +2442,7 @@ Partial Public Class J07016F画
         End If
 
         J001239.Text = StrConv(J001239.Text, VbStrConv.Narrow)
-        If IsNumeric(J001239.Text) = False Then
+        If Decimal.TryParse(J001239.Text, Nothing) = False Then
             J001239.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2453,7 +2453,7 @@ Partial Public Class J07016F画
         End If
 
         J001439.Text = StrConv(J001439.Text, VbStrConv.Narrow)
-        If IsNumeric(J001439.Text) = False Then
+        If Decimal.TryParse(J001439.Text, Nothing) = False Then
             J001439.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2464,7 +2464,7 @@ Partial Public Class J07016F画
         End If
 
         J001539.Text = StrConv(J001539.Text, VbStrConv.Narrow)
-        If IsNumeric(J001539.Text) = False Then
+        If Decimal.TryParse(J001539.Text, Nothing) = False Then
             J001539.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2476,7 +2476,7 @@ Partial Public Class J07016F画
 
         ' Suffix 40 group, four boxes in the usual order.
         J001140.Text = StrConv(J001140.Text, VbStrConv.Narrow)
-        If IsNumeric(J001140.Text) = False Then
+        If Decimal.TryParse(J001140.Text, Nothing) = False Then
             J001140.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2487,7 +2487,7 @@ Partial Public Class J07016F画
         End If
 
         J001240.Text = StrConv(J001240.Text, VbStrConv.Narrow)
-        If IsNumeric(J001240.Text) = False Then
+        If Decimal.TryParse(J001240.Text, Nothing) = False Then
             J001240.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2498,7 +2498,7 @@ Partial Public Class J07016F画
         End If
 
         J001440.Text = StrConv(J001440.Text, VbStrConv.Narrow)
-        If IsNumeric(J001440.Text) = False Then
+        If Decimal.TryParse(J001440.Text, Nothing) = False Then
             J001440.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2509,7 +2509,7 @@ Partial Public Class J07016F画
         End If
 
         J001540.Text = StrConv(J001540.Text, VbStrConv.Narrow)
-        If IsNumeric(J001540.Text) = False Then
+        If Decimal.TryParse(J001540.Text, Nothing) = False Then
             J001540.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2521,7 +2521,7 @@ Partial Public Class J07016F画
 
         ' Suffix 41 group. A passing value keeps its grouped form on any later check.
         J001141.Text = StrConv(J001141.Text, VbStrConv.Narrow)
-        If IsNumeric(J001141.Text) = False Then
+        If Decimal.TryParse(J001141.Text, Nothing) = False Then
             J001141.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2532,7 +2532,7 @@ Partial Public Class J07016F画
         End If
 
         J001241.Text = StrConv(J001241.Text, VbStrConv.Narrow)
-        If IsNumeric(J001241.Text) = False Then
+        If Decimal.TryParse(J001241.Text, Nothing) = False Then
             J001241.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2543,7 +2543,7 @@ Partial Public Class J07016F画
         End If
 
         J001441.Text = StrConv(J001441.Text, VbStrConv.Narrow)
-        If IsNumeric(J001441.Text) = False Then
+        If Decimal.TryParse(J001441.Text, Nothing) = False Then
             J001441.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2554,7 +2554,7 @@ Partial Public Class J07016F画
         End If
 
         J001541.Text = StrConv(J001541.Text, VbStrConv.Narrow)
-        If IsNumeric(J001541.Text) = False Then
+        If Decimal.TryParse(J001541.Text, Nothing) = False Then
             J001541.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2566,7 +2566,7 @@ Partial Public Class J07016F画
 
         ' Suffix 42 group, same four-box sequence.
         J001142.Text = StrConv(J001142.Text, VbStrConv.Narrow)
-        If IsNumeric(J001142.Text) = False Then
+        If Decimal.TryParse(J001142.Text, Nothing) = False Then
             J001142.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2577,7 +2577,7 @@ Partial Public Class J07016F画
         End If
 
         J001242.Text = StrConv(J001242.Text, VbStrConv.Narrow)
-        If IsNumeric(J001242.Text) = False Then
+        If Decimal.TryParse(J001242.Text, Nothing) = False Then
             J001242.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2588,7 +2588,7 @@ Partial Public Class J07016F画
         End If
 
         J001442.Text = StrConv(J001442.Text, VbStrConv.Narrow)
-        If IsNumeric(J001442.Text) = False Then
+        If Decimal.TryParse(J001442.Text, Nothing) = False Then
             J001442.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2599,7 +2599,7 @@ Partial Public Class J07016F画
         End If
 
         J001542.Text = StrConv(J001542.Text, VbStrConv.Narrow)
-        If IsNumeric(J001542.Text) = False Then
+        If Decimal.TryParse(J001542.Text, Nothing) = False Then
             J001542.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2612,7 +2612,7 @@ Partial Public Class J07016F画
         ' Suffix 43 group. Full-width input here is narrowed before the test, like everywhere
         ' else.
         J001143.Text = StrConv(J001143.Text, VbStrConv.Narrow)
-        If IsNumeric(J001143.Text) = False Then
+        If Decimal.TryParse(J001143.Text, Nothing) = False Then
             J001143.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2623,7 +2623,7 @@ Partial Public Class J07016F画
         End If
 
         J001243.Text = StrConv(J001243.Text, VbStrConv.Narrow)
-        If IsNumeric(J001243.Text) = False Then
+        If Decimal.TryParse(J001243.Text, Nothing) = False Then
             J001243.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2634,7 +2634,7 @@ Partial Public Class J07016F画
         End If
 
         J001443.Text = StrConv(J001443.Text, VbStrConv.Narrow)
-        If IsNumeric(J001443.Text) = False Then
+        If Decimal.TryParse(J001443.Text, Nothing) = False Then
             J001443.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2645,7 +2645,7 @@ Partial Public Class J07016F画
         End If
 
         J001543.Text = StrConv(J001543.Text, VbStrConv.Narrow)
-        If IsNumeric(J001543.Text) = False Then
+        If Decimal.TryParse(J001543.Text, Nothing) = False Then
             J001543.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2657,7 +2657,7 @@ Partial Public Class J07016F画
 
         ' Suffix 44 group, four boxes.
         J001144.Text = StrConv(J001144.Text, VbStrConv.Narrow)
-        If IsNumeric(J001144.Text) = False Then
+        If Decimal.TryParse(J001144.Text, Nothing) = False Then
             J001144.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2668,7 +2668,7 @@ Partial Public Class J07016F画
         End If
 
         J001244.Text = StrConv(J001244.Text, VbStrConv.Narrow)
-        If IsNumeric(J001244.Text) = False Then
+        If Decimal.TryParse(J001244.Text, Nothing) = False Then
             J001244.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2679,7 +2679,7 @@ Partial Public Class J07016F画
         End If
 
         J001444.Text = StrConv(J001444.Text, VbStrConv.Narrow)
-        If IsNumeric(J001444.Text) = False Then
+        If Decimal.TryParse(J001444.Text, Nothing) = False Then
             J001444.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2690,7 +2690,7 @@ Partial Public Class J07016F画
         End If
 
         J001544.Text = StrConv(J001544.Text, VbStrConv.Narrow)
-        If IsNumeric(J001544.Text) = False Then
+        If Decimal.TryParse(J001544.Text, Nothing) = False Then
             J001544.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2702,7 +2702,7 @@ Partial Public Class J07016F画
 
         ' Suffix 45 group. The halfway point of the four-box groups.
         J001145.Text = StrConv(J001145.Text, VbStrConv.Narrow)
-        If IsNumeric(J001145.Text) = False Then
+        If Decimal.TryParse(J001145.Text, Nothing) = False Then
             J001145.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2713,7 +2713,7 @@ Partial Public Class J07016F画
         End If
 
         J001245.Text = StrConv(J001245.Text, VbStrConv.Narrow)
-        If IsNumeric(J001245.Text) = False Then
+        If Decimal.TryParse(J001245.Text, Nothing) = False Then
             J001245.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2724,7 +2724,7 @@ Partial Public Class J07016F画
         End If
 
         J001445.Text = StrConv(J001445.Text, VbStrConv.Narrow)
-        If IsNumeric(J001445.Text) = False Then
+        If Decimal.TryParse(J001445.Text, Nothing) = False Then
             J001445.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2735,7 +2735,7 @@ Partial Public Class J07016F画
         End If
 
         J001545.Text = StrConv(J001545.Text, VbStrConv.Narrow)
-        If IsNumeric(J001545.Text) = False Then
+        If Decimal.TryParse(J001545.Text, Nothing) = False Then
             J001545.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2747,7 +2747,7 @@ Partial Public Class J07016F画
 
         ' Suffix 46 group, same order and steps.
         J001146.Text = StrConv(J001146.Text, VbStrConv.Narrow)
-        If IsNumeric(J001146.Text) = False Then
+        If Decimal.TryParse(J001146.Text, Nothing) = False Then
             J001146.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2758,7 +2758,7 @@ Partial Public Class J07016F画
         End If
 
         J001246.Text = StrConv(J001246.Text, VbStrConv.Narrow)
-        If IsNumeric(J001246.Text) = False Then
+        If Decimal.TryParse(J001246.Text, Nothing) = False Then
             J001246.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2769,7 +2769,7 @@ Partial Public Class J07016F画
         End If
 
         J001446.Text = StrConv(J001446.Text, VbStrConv.Narrow)
-        If IsNumeric(J001446.Text) = False Then
+        If Decimal.TryParse(J001446.Text, Nothing) = False Then
             J001446.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2780,7 +2780,7 @@ Partial Public Class J07016F画
         End If
 
         J001546.Text = StrConv(J001546.Text, VbStrConv.Narrow)
-        If IsNumeric(J001546.Text) = False Then
+        If Decimal.TryParse(J001546.Text, Nothing) = False Then
             J001546.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2793,7 +2793,7 @@ Partial Public Class J07016F画
         ' Suffix 47 group. Fractions are rounded to whole numbers in the shown text when a box
         ' passes.
         J001147.Text = StrConv(J001147.Text, VbStrConv.Narrow)
-        If IsNumeric(J001147.Text) = False Then
+        If Decimal.TryParse(J001147.Text, Nothing) = False Then
             J001147.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2804,7 +2804,7 @@ Partial Public Class J07016F画
         End If
 
         J001247.Text = StrConv(J001247.Text, VbStrConv.Narrow)
-        If IsNumeric(J001247.Text) = False Then
+        If Decimal.TryParse(J001247.Text, Nothing) = False Then
             J001247.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2815,7 +2815,7 @@ Partial Public Class J07016F画
         End If
 
         J001447.Text = StrConv(J001447.Text, VbStrConv.Narrow)
-        If IsNumeric(J001447.Text) = False Then
+        If Decimal.TryParse(J001447.Text, Nothing) = False Then
             J001447.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2826,7 +2826,7 @@ Partial Public Class J07016F画
         End If
 
         J001547.Text = StrConv(J001547.Text, VbStrConv.Narrow)
-        If IsNumeric(J001547.Text) = False Then
+        If Decimal.TryParse(J001547.Text, Nothing) = False Then
             J001547.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2838,7 +2838,7 @@ Partial Public Class J07016F画
 
         ' Suffix 48 group, four boxes.
         J001148.Text = StrConv(J001148.Text, VbStrConv.Narrow)
-        If IsNumeric(J001148.Text) = False Then
+        If Decimal.TryParse(J001148.Text, Nothing) = False Then
             J001148.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2849,7 +2849,7 @@ Partial Public Class J07016F画
         End If
 
         J001248.Text = StrConv(J001248.Text, VbStrConv.Narrow)
-        If IsNumeric(J001248.Text) = False Then
+        If Decimal.TryParse(J001248.Text, Nothing) = False Then
             J001248.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2860,7 +2860,7 @@ Partial Public Class J07016F画
         End If
 
         J001448.Text = StrConv(J001448.Text, VbStrConv.Narrow)
-        If IsNumeric(J001448.Text) = False Then
+        If Decimal.TryParse(J001448.Text, Nothing) = False Then
             J001448.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2871,7 +2871,7 @@ Partial Public Class J07016F画
         End If
 
         J001548.Text = StrConv(J001548.Text, VbStrConv.Narrow)
-        If IsNumeric(J001548.Text) = False Then
+        If Decimal.TryParse(J001548.Text, Nothing) = False Then
             J001548.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2883,7 +2883,7 @@ Partial Public Class J07016F画
 
         ' Suffix 49 group. A failure here becomes the focus target only if nothing earlier failed.
         J001149.Text = StrConv(J001149.Text, VbStrConv.Narrow)
-        If IsNumeric(J001149.Text) = False Then
+        If Decimal.TryParse(J001149.Text, Nothing) = False Then
             J001149.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2894,7 +2894,7 @@ Partial Public Class J07016F画
         End If
 
         J001249.Text = StrConv(J001249.Text, VbStrConv.Narrow)
-        If IsNumeric(J001249.Text) = False Then
+        If Decimal.TryParse(J001249.Text, Nothing) = False Then
             J001249.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2905,7 +2905,7 @@ Partial Public Class J07016F画
         End If
 
         J001449.Text = StrConv(J001449.Text, VbStrConv.Narrow)
-        If IsNumeric(J001449.Text) = False Then
+        If Decimal.TryParse(J001449.Text, Nothing) = False Then
             J001449.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2916,7 +2916,7 @@ Partial Public Class J07016F画
         End If
 
         J001549.Text = StrConv(J001549.Text, VbStrConv.Narrow)
-        If IsNumeric(J001549.Text) = False Then
+        If Decimal.TryParse(J001549.Text, Nothing) = False Then
             J001549.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2928,7 +2928,7 @@ Partial Public Class J07016F画
 
         ' Suffix 50 group, same four-box pattern.
         J001150.Text = StrConv(J001150.Text, VbStrConv.Narrow)
-        If IsNumeric(J001150.Text) = False Then
+        If Decimal.TryParse(J001150.Text, Nothing) = False Then
             J001150.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2939,7 +2939,7 @@ Partial Public Class J07016F画
         End If
 
         J001250.Text = StrConv(J001250.Text, VbStrConv.Narrow)
-        If IsNumeric(J001250.Text) = False Then
+        If Decimal.TryParse(J001250.Text, Nothing) = False Then
             J001250.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2950,7 +2950,7 @@ Partial Public Class J07016F画
         End If
 
         J001450.Text = StrConv(J001450.Text, VbStrConv.Narrow)
-        If IsNumeric(J001450.Text) = False Then
+        If Decimal.TryParse(J001450.Text, Nothing) = False Then
             J001450.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2961,7 +2961,7 @@ Partial Public Class J07016F画
         End If
 
         J001550.Text = StrConv(J001550.Text, VbStrConv.Narrow)
-        If IsNumeric(J001550.Text) = False Then
+        If Decimal.TryParse(J001550.Text, Nothing) = False Then
             J001550.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2973,7 +2973,7 @@ Partial Public Class J07016F画
 
         ' Suffix 51 group, checked J001151, J001251, J001451, J001551.
         J001151.Text = StrConv(J001151.Text, VbStrConv.Narrow)
-        If IsNumeric(J001151.Text) = False Then
+        If Decimal.TryParse(J001151.Text, Nothing) = False Then
             J001151.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2984,7 +2984,7 @@ Partial Public Class J07016F画
         End If
 
         J001251.Text = StrConv(J001251.Text, VbStrConv.Narrow)
-        If IsNumeric(J001251.Text) = False Then
+        If Decimal.TryParse(J001251.Text, Nothing) = False Then
             J001251.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -2995,7 +2995,7 @@ Partial Public Class J07016F画
         End If
 
         J001451.Text = StrConv(J001451.Text, VbStrConv.Narrow)
-        If IsNumeric(J001451.Text) = False Then
+        If Decimal.TryParse(J001451.Text, Nothing) = False Then
             J001451.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -3006,7 +3006,7 @@ Partial Public Class J07016F画
         End If
 
         J001551.Text = StrConv(J001551.Text, VbStrConv.Narrow)
-        If IsNumeric(J001551.Text) = False Then
+        If Decimal.TryParse(J001551.Text, Nothing) = False Then
             J001551.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -3018,7 +3018,7 @@ Partial Public Class J07016F画
 
         ' Suffix 52 group, four boxes.
         J001152.Text = StrConv(J001152.Text, VbStrConv.Narrow)
-        If IsNumeric(J001152.Text) = False Then
+        If Decimal.TryParse(J001152.Text, Nothing) = False Then
             J001152.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -3029,7 +3029,7 @@ Partial Public Class J07016F画
         End If
 
         J001252.Text = StrConv(J001252.Text, VbStrConv.Narrow)
-        If IsNumeric(J001252.Text) = False Then
+        If Decimal.TryParse(J001252.Text, Nothing) = False Then
             J001252.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -3040,7 +3040,7 @@ Partial Public Class J07016F画
         End If
 
         J001452.Text = StrConv(J001452.Text, VbStrConv.Narrow)
-        If IsNumeric(J001452.Text) = False Then
+        If Decimal.TryParse(J001452.Text, Nothing) = False Then
             J001452.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -3051,7 +3051,7 @@ Partial Public Class J07016F画
         End If
 
         J001552.Text = StrConv(J001552.Text, VbStrConv.Narrow)
-        If IsNumeric(J001552.Text) = False Then
+        If Decimal.TryParse(J001552.Text, Nothing) = False Then
             J001552.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -3063,7 +3063,7 @@ Partial Public Class J07016F画
 
         ' Suffix 53 group. Each bad box is reset to "0" regardless of the focus target.
         J001153.Text = StrConv(J001153.Text, VbStrConv.Narrow)
-        If IsNumeric(J001153.Text) = False Then
+        If Decimal.TryParse(J001153.Text, Nothing) = False Then
             J001153.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -3074,7 +3074,7 @@ Partial Public Class J07016F画
         End If
 
         J001253.Text = StrConv(J001253.Text, VbStrConv.Narrow)
-        If IsNumeric(J001253.Text) = False Then
+        If Decimal.TryParse(J001253.Text, Nothing) = False Then
             J001253.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -3085,7 +3085,7 @@ Partial Public Class J07016F画
         End If
 
         J001453.Text = StrConv(J001453.Text, VbStrConv.Narrow)
-        If IsNumeric(J001453.Text) = False Then
+        If Decimal.TryParse(J001453.Text, Nothing) = False Then
             J001453.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -3096,7 +3096,7 @@ Partial Public Class J07016F画
         End If
 
         J001553.Text = StrConv(J001553.Text, VbStrConv.Narrow)
-        If IsNumeric(J001553.Text) = False Then
+        If Decimal.TryParse(J001553.Text, Nothing) = False Then
             J001553.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -3108,7 +3108,7 @@ Partial Public Class J07016F画
 
         ' Suffix 54 group, same sequence.
         J001154.Text = StrConv(J001154.Text, VbStrConv.Narrow)
-        If IsNumeric(J001154.Text) = False Then
+        If Decimal.TryParse(J001154.Text, Nothing) = False Then
             J001154.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -3119,7 +3119,7 @@ Partial Public Class J07016F画
         End If
 
         J001254.Text = StrConv(J001254.Text, VbStrConv.Narrow)
-        If IsNumeric(J001254.Text) = False Then
+        If Decimal.TryParse(J001254.Text, Nothing) = False Then
             J001254.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -3130,7 +3130,7 @@ Partial Public Class J07016F画
         End If
 
         J001454.Text = StrConv(J001454.Text, VbStrConv.Narrow)
-        If IsNumeric(J001454.Text) = False Then
+        If Decimal.TryParse(J001454.Text, Nothing) = False Then
             J001454.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -3141,7 +3141,7 @@ Partial Public Class J07016F画
         End If
 
         J001554.Text = StrConv(J001554.Text, VbStrConv.Narrow)
-        If IsNumeric(J001554.Text) = False Then
+        If Decimal.TryParse(J001554.Text, Nothing) = False Then
             J001554.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -3153,7 +3153,7 @@ Partial Public Class J07016F画
 
         ' Suffix 55 group, four boxes.
         J001155.Text = StrConv(J001155.Text, VbStrConv.Narrow)
-        If IsNumeric(J001155.Text) = False Then
+        If Decimal.TryParse(J001155.Text, Nothing) = False Then
             J001155.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -3164,7 +3164,7 @@ Partial Public Class J07016F画
         End If
 
         J001255.Text = StrConv(J001255.Text, VbStrConv.Narrow)
-        If IsNumeric(J001255.Text) = False Then
+        If Decimal.TryParse(J001255.Text, Nothing) = False Then
             J001255.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -3175,7 +3175,7 @@ Partial Public Class J07016F画
         End If
 
         J001455.Text = StrConv(J001455.Text, VbStrConv.Narrow)
-        If IsNumeric(J001455.Text) = False Then
+        If Decimal.TryParse(J001455.Text, Nothing) = False Then
             J001455.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -3186,7 +3186,7 @@ Partial Public Class J07016F画
         End If
 
         J001555.Text = StrConv(J001555.Text, VbStrConv.Narrow)
-        If IsNumeric(J001555.Text) = False Then
+        If Decimal.TryParse(J001555.Text, Nothing) = False Then
             J001555.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -3198,7 +3198,7 @@ Partial Public Class J07016F画
 
         ' Suffix 56 group. Its boxes are behind almost every other box in focus priority.
         J001156.Text = StrConv(J001156.Text, VbStrConv.Narrow)
-        If IsNumeric(J001156.Text) = False Then
+        If Decimal.TryParse(J001156.Text, Nothing) = False Then
             J001156.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -3209,7 +3209,7 @@ Partial Public Class J07016F画
         End If
 
         J001256.Text = StrConv(J001256.Text, VbStrConv.Narrow)
-        If IsNumeric(J001256.Text) = False Then
+        If Decimal.TryParse(J001256.Text, Nothing) = False Then
             J001256.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -3220,7 +3220,7 @@ Partial Public Class J07016F画
         End If
 
         J001456.Text = StrConv(J001456.Text, VbStrConv.Narrow)
-        If IsNumeric(J001456.Text) = False Then
+        If Decimal.TryParse(J001456.Text, Nothing) = False Then
             J001456.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -3231,7 +3231,7 @@ Partial Public Class J07016F画
         End If
 
         J001556.Text = StrConv(J001556.Text, VbStrConv.Narrow)
-        If IsNumeric(J001556.Text) = False Then
+        If Decimal.TryParse(J001556.Text, Nothing) = False Then
             J001556.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -3243,7 +3243,7 @@ Partial Public Class J07016F画
 
         ' Suffix 57 group, same four-box order.
         J001157.Text = StrConv(J001157.Text, VbStrConv.Narrow)
-        If IsNumeric(J001157.Text) = False Then
+        If Decimal.TryParse(J001157.Text, Nothing) = False Then
             J001157.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -3254,7 +3254,7 @@ Partial Public Class J07016F画
         End If
 
         J001257.Text = StrConv(J001257.Text, VbStrConv.Narrow)
-        If IsNumeric(J001257.Text) = False Then
+        If Decimal.TryParse(J001257.Text, Nothing) = False Then
             J001257.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -3265,7 +3265,7 @@ Partial Public Class J07016F画
         End If
 
         J001457.Text = StrConv(J001457.Text, VbStrConv.Narrow)
-        If IsNumeric(J001457.Text) = False Then
+        If Decimal.TryParse(J001457.Text, Nothing) = False Then
             J001457.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -3276,7 +3276,7 @@ Partial Public Class J07016F画
         End If
 
         J001557.Text = StrConv(J001557.Text, VbStrConv.Narrow)
-        If IsNumeric(J001557.Text) = False Then
+        If Decimal.TryParse(J001557.Text, Nothing) = False Then
             J001557.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -3288,7 +3288,7 @@ Partial Public Class J07016F画
 
         ' Suffix 58 group, four boxes.
         J001158.Text = StrConv(J001158.Text, VbStrConv.Narrow)
-        If IsNumeric(J001158.Text) = False Then
+        If Decimal.TryParse(J001158.Text, Nothing) = False Then
             J001158.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -3299,7 +3299,7 @@ Partial Public Class J07016F画
         End If
 
         J001258.Text = StrConv(J001258.Text, VbStrConv.Narrow)
-        If IsNumeric(J001258.Text) = False Then
+        If Decimal.TryParse(J001258.Text, Nothing) = False Then
             J001258.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -3310,7 +3310,7 @@ Partial Public Class J07016F画
         End If
 
         J001458.Text = StrConv(J001458.Text, VbStrConv.Narrow)
-        If IsNumeric(J001458.Text) = False Then
+        If Decimal.TryParse(J001458.Text, Nothing) = False Then
             J001458.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -3321,7 +3321,7 @@ Partial Public Class J07016F画
         End If
 
         J001558.Text = StrConv(J001558.Text, VbStrConv.Narrow)
-        If IsNumeric(J001558.Text) = False Then
+        If Decimal.TryParse(J001558.Text, Nothing) = False Then
             J001558.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -3333,7 +3333,7 @@ Partial Public Class J07016F画
 
         ' Suffix 59 group, same steps.
         J001159.Text = StrConv(J001159.Text, VbStrConv.Narrow)
-        If IsNumeric(J001159.Text) = False Then
+        If Decimal.TryParse(J001159.Text, Nothing) = False Then
             J001159.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -3344,7 +3344,7 @@ Partial Public Class J07016F画
         End If
 
         J001259.Text = StrConv(J001259.Text, VbStrConv.Narrow)
-        If IsNumeric(J001259.Text) = False Then
+        If Decimal.TryParse(J001259.Text, Nothing) = False Then
             J001259.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -3355,7 +3355,7 @@ Partial Public Class J07016F画
         End If
 
         J001459.Text = StrConv(J001459.Text, VbStrConv.Narrow)
-        If IsNumeric(J001459.Text) = False Then
+        If Decimal.TryParse(J001459.Text, Nothing) = False Then
             J001459.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -3366,7 +3366,7 @@ Partial Public Class J07016F画
         End If
 
         J001559.Text = StrConv(J001559.Text, VbStrConv.Narrow)
-        If IsNumeric(J001559.Text) = False Then
+        If Decimal.TryParse(J001559.Text, Nothing) = False Then
             J001559.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -3379,7 +3379,7 @@ Partial Public Class J07016F画
         ' Suffix 60 group, the last one checked. J001560 is the lowest-priority focus target on
         ' the page.
         J001160.Text = StrConv(J001160.Text, VbStrConv.Narrow)
-        If IsNumeric(J001160.Text) = False Then
+        If Decimal.TryParse(J001160.Text, Nothing) = False Then
             J001160.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -3390,7 +3390,7 @@ Partial Public Class J07016F画
         End If
 
         J001260.Text = StrConv(J001260.Text, VbStrConv.Narrow)
-        If IsNumeric(J001260.Text) = False Then
+        If Decimal.TryParse(J001260.Text, Nothing) = False Then
             J001260.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -3401,7 +3401,7 @@ Partial Public Class J07016F画
         End If
 
         J001460.Text = StrConv(J001460.Text, VbStrConv.Narrow)
-        If IsNumeric(J001460.Text) = False Then
+        If Decimal.TryParse(J001460.Text, Nothing) = False Then
             J001460.Text = 0
             If blnErr = False Then
                 blnErr = True
@@ -3412,7 +3412,7 @@ Partial Public Class J07016F画
         End If
 
         J001560.Text = StrConv(J001560.Text, VbStrConv.Narrow)
-        If IsNumeric(J001560.Text) = False Then
+        If Decimal.TryParse(J001560.Text, Nothing) = False Then
             J001560.Text = 0
             If blnErr = False Then
                 blnErr = True

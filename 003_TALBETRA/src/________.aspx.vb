@@ -22,11 +22,11 @@ Partial Public Class J070112F画
 
         '単体
         J001101.Text = StrConv(J001101.Text, VbStrConv.Narrow)
-        ' The Narrow conversion on the line above runs before IsNumeric and Decimal.Parse, so both
+        ' The Narrow conversion on the line above runs before Decimal.TryParse and Decimal.Parse, so both
         ' see half-width text. The field keeps the half-width form even when it then fails.
         ' Example: "１２３４５" is narrowed to "12345", passes, and is stored as "12,345".
-        If IsNumeric(J001101.Text) = False Then
-            ' An empty or all-blank field also fails IsNumeric, so every field must hold a value;
+        If Decimal.TryParse(J001101.Text, Nothing) = False Then
+            ' An empty or all-blank field also fails Decimal.TryParse, so every field must hold a value;
             ' blank counts as an error, not as zero. Assigning the Integer 0 to Text stores the
             ' string "0" by implicit conversion. Because "0" is numeric, submitting again without
             ' edits passes the check with 0 in that field.
@@ -42,14 +42,14 @@ Partial Public Class J070112F画
             ' The trailing 0 in the pattern makes a zero amount print as "0" instead of an empty
             ' string. The pattern has no decimal part, so any fraction is rounded off: "1234567.8"
             ' is written back as "1,234,568", and "-5000" as "-5,000". Decimal.Parse and
-            ' String.Format both use the current culture, and IsNumeric accepts group separators.
+            ' String.Format both use the current culture, and Decimal.TryParse accepts group separators.
             ' So "1,234" left by an earlier pass parses back to 1234 and is written again
             ' unchanged.
             J001101.Text = String.Format("{0:###,###,###,##0}", CDec(J001101.Text))
         End If
 
         J001201.Text = StrConv(J001201.Text, VbStrConv.Narrow)
-        If IsNumeric(J001201.Text) = False Then
+        If Decimal.TryParse(J001201.Text, Nothing) = False Then
             J001201.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -60,7 +60,7 @@ Partial Public Class J070112F画
         End If
 
         J001401.Text = StrConv(J001401.Text, VbStrConv.Narrow)
-        If IsNumeric(J001401.Text) = False Then
+        If Decimal.TryParse(J001401.Text, Nothing) = False Then
             J001401.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -71,7 +71,7 @@ Partial Public Class J070112F画
         End If
 
         J001501.Text = StrConv(J001501.Text, VbStrConv.Narrow)
-        If IsNumeric(J001501.Text) = False Then
+        If Decimal.TryParse(J001501.Text, Nothing) = False Then
             J001501.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -82,7 +82,7 @@ Partial Public Class J070112F画
         End If
 
         J001601.Text = StrConv(J001601.Text, VbStrConv.Narrow)
-        If IsNumeric(J001601.Text) = False Then
+        If Decimal.TryParse(J001601.Text, Nothing) = False Then
             J001601.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -96,7 +96,7 @@ Partial Public Class J070112F画
         J001102.Text = StrConv(J001102.Text, VbStrConv.Narrow)
         ' The five fields ending in 02 are checked only after all five ending in 01, so a bad 01
         ' field always takes focus ahead of any bad 02 field.
-        If IsNumeric(J001102.Text) = False Then
+        If Decimal.TryParse(J001102.Text, Nothing) = False Then
             J001102.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -107,7 +107,7 @@ Partial Public Class J070112F画
         End If
 
         J001202.Text = StrConv(J001202.Text, VbStrConv.Narrow)
-        If IsNumeric(J001202.Text) = False Then
+        If Decimal.TryParse(J001202.Text, Nothing) = False Then
             J001202.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -118,7 +118,7 @@ Partial Public Class J070112F画
         End If
 
         J001402.Text = StrConv(J001402.Text, VbStrConv.Narrow)
-        If IsNumeric(J001402.Text) = False Then
+        If Decimal.TryParse(J001402.Text, Nothing) = False Then
             J001402.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -129,7 +129,7 @@ Partial Public Class J070112F画
         End If
 
         J001502.Text = StrConv(J001502.Text, VbStrConv.Narrow)
-        If IsNumeric(J001502.Text) = False Then
+        If Decimal.TryParse(J001502.Text, Nothing) = False Then
             J001502.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -140,7 +140,7 @@ Partial Public Class J070112F画
         End If
 
         J001602.Text = StrConv(J001602.Text, VbStrConv.Narrow)
-        If IsNumeric(J001602.Text) = False Then
+        If Decimal.TryParse(J001602.Text, Nothing) = False Then
             J001602.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -155,7 +155,7 @@ Partial Public Class J070112F画
         ' Fields ending in 03, five of them. Like every group in this method, the set is J0011xx,
         ' J0012xx, J0014xx, J0015xx and J0016xx; no J0013xx field is read or rewritten anywhere
         ' here.
-        If IsNumeric(J001103.Text) = False Then
+        If Decimal.TryParse(J001103.Text, Nothing) = False Then
             J001103.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -166,7 +166,7 @@ Partial Public Class J070112F画
         End If
 
         J001203.Text = StrConv(J001203.Text, VbStrConv.Narrow)
-        If IsNumeric(J001203.Text) = False Then
+        If Decimal.TryParse(J001203.Text, Nothing) = False Then
             J001203.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -177,7 +177,7 @@ Partial Public Class J070112F画
         End If
 
         J001403.Text = StrConv(J001403.Text, VbStrConv.Narrow)
-        If IsNumeric(J001403.Text) = False Then
+        If Decimal.TryParse(J001403.Text, Nothing) = False Then
             J001403.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -188,7 +188,7 @@ Partial Public Class J070112F画
         End If
 
         J001503.Text = StrConv(J001503.Text, VbStrConv.Narrow)
-        If IsNumeric(J001503.Text) = False Then
+        If Decimal.TryParse(J001503.Text, Nothing) = False Then
             J001503.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -199,7 +199,7 @@ Partial Public Class J070112F画
         End If
 
         J001603.Text = StrConv(J001603.Text, VbStrConv.Narrow)
-        If IsNumeric(J001603.Text) = False Then
+        If Decimal.TryParse(J001603.Text, Nothing) = False Then
             J001603.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -213,7 +213,7 @@ Partial Public Class J070112F画
         J001104.Text = StrConv(J001104.Text, VbStrConv.Narrow)
         ' Fields ending in 04. Same steps as above: narrow, test, then either reset to "0" and
         ' maybe record focus, or reformat.
-        If IsNumeric(J001104.Text) = False Then
+        If Decimal.TryParse(J001104.Text, Nothing) = False Then
             J001104.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -224,7 +224,7 @@ Partial Public Class J070112F画
         End If
 
         J001204.Text = StrConv(J001204.Text, VbStrConv.Narrow)
-        If IsNumeric(J001204.Text) = False Then
+        If Decimal.TryParse(J001204.Text, Nothing) = False Then
             J001204.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -235,7 +235,7 @@ Partial Public Class J070112F画
         End If
 
         J001404.Text = StrConv(J001404.Text, VbStrConv.Narrow)
-        If IsNumeric(J001404.Text) = False Then
+        If Decimal.TryParse(J001404.Text, Nothing) = False Then
             J001404.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -246,7 +246,7 @@ Partial Public Class J070112F画
         End If
 
         J001504.Text = StrConv(J001504.Text, VbStrConv.Narrow)
-        If IsNumeric(J001504.Text) = False Then
+        If Decimal.TryParse(J001504.Text, Nothing) = False Then
             J001504.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -257,7 +257,7 @@ Partial Public Class J070112F画
         End If
 
         J001604.Text = StrConv(J001604.Text, VbStrConv.Narrow)
-        If IsNumeric(J001604.Text) = False Then
+        If Decimal.TryParse(J001604.Text, Nothing) = False Then
             J001604.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -271,7 +271,7 @@ Partial Public Class J070112F画
         J001105.Text = StrConv(J001105.Text, VbStrConv.Narrow)
         ' Fields ending in 05. Within a group the order is 11, 12, 14, 15, 16 by prefix, and that
         ' order decides focus when more than one field in the group fails.
-        If IsNumeric(J001105.Text) = False Then
+        If Decimal.TryParse(J001105.Text, Nothing) = False Then
             J001105.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -282,7 +282,7 @@ Partial Public Class J070112F画
         End If
 
         J001205.Text = StrConv(J001205.Text, VbStrConv.Narrow)
-        If IsNumeric(J001205.Text) = False Then
+        If Decimal.TryParse(J001205.Text, Nothing) = False Then
             J001205.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -293,7 +293,7 @@ Partial Public Class J070112F画
         End If
 
         J001405.Text = StrConv(J001405.Text, VbStrConv.Narrow)
-        If IsNumeric(J001405.Text) = False Then
+        If Decimal.TryParse(J001405.Text, Nothing) = False Then
             J001405.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -304,7 +304,7 @@ Partial Public Class J070112F画
         End If
 
         J001505.Text = StrConv(J001505.Text, VbStrConv.Narrow)
-        If IsNumeric(J001505.Text) = False Then
+        If Decimal.TryParse(J001505.Text, Nothing) = False Then
             J001505.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -315,7 +315,7 @@ Partial Public Class J070112F画
         End If
 
         J001605.Text = StrConv(J001605.Text, VbStrConv.Narrow)
-        If IsNumeric(J001605.Text) = False Then
+        If Decimal.TryParse(J001605.Text, Nothing) = False Then
             J001605.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -329,7 +329,7 @@ Partial Public Class J070112F画
         J001106.Text = StrConv(J001106.Text, VbStrConv.Narrow)
         ' Fields ending in 06. Nothing in one group depends on another, so groups could be moved,
         ' but moving them changes which failure receives focus.
-        If IsNumeric(J001106.Text) = False Then
+        If Decimal.TryParse(J001106.Text, Nothing) = False Then
             J001106.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -340,7 +340,7 @@ Partial Public Class J070112F画
         End If
 
         J001206.Text = StrConv(J001206.Text, VbStrConv.Narrow)
-        If IsNumeric(J001206.Text) = False Then
+        If Decimal.TryParse(J001206.Text, Nothing) = False Then
             J001206.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -351,7 +351,7 @@ Partial Public Class J070112F画
         End If
 
         J001406.Text = StrConv(J001406.Text, VbStrConv.Narrow)
-        If IsNumeric(J001406.Text) = False Then
+        If Decimal.TryParse(J001406.Text, Nothing) = False Then
             J001406.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -362,7 +362,7 @@ Partial Public Class J070112F画
         End If
 
         J001506.Text = StrConv(J001506.Text, VbStrConv.Narrow)
-        If IsNumeric(J001506.Text) = False Then
+        If Decimal.TryParse(J001506.Text, Nothing) = False Then
             J001506.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -373,7 +373,7 @@ Partial Public Class J070112F画
         End If
 
         J001606.Text = StrConv(J001606.Text, VbStrConv.Narrow)
-        If IsNumeric(J001606.Text) = False Then
+        If Decimal.TryParse(J001606.Text, Nothing) = False Then
             J001606.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -386,7 +386,7 @@ Partial Public Class J070112F画
         '発送費
         J001107.Text = StrConv(J001107.Text, VbStrConv.Narrow)
         ' Fields ending in 07, five fields.
-        If IsNumeric(J001107.Text) = False Then
+        If Decimal.TryParse(J001107.Text, Nothing) = False Then
             J001107.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -397,7 +397,7 @@ Partial Public Class J070112F画
         End If
 
         J001207.Text = StrConv(J001207.Text, VbStrConv.Narrow)
-        If IsNumeric(J001207.Text) = False Then
+        If Decimal.TryParse(J001207.Text, Nothing) = False Then
             J001207.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -408,7 +408,7 @@ Partial Public Class J070112F画
         End If
 
         J001407.Text = StrConv(J001407.Text, VbStrConv.Narrow)
-        If IsNumeric(J001407.Text) = False Then
+        If Decimal.TryParse(J001407.Text, Nothing) = False Then
             J001407.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -419,7 +419,7 @@ Partial Public Class J070112F画
         End If
 
         J001507.Text = StrConv(J001507.Text, VbStrConv.Narrow)
-        If IsNumeric(J001507.Text) = False Then
+        If Decimal.TryParse(J001507.Text, Nothing) = False Then
             J001507.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -430,7 +430,7 @@ Partial Public Class J070112F画
         End If
 
         J001607.Text = StrConv(J001607.Text, VbStrConv.Narrow)
-        If IsNumeric(J001607.Text) = False Then
+        If Decimal.TryParse(J001607.Text, Nothing) = False Then
             J001607.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -443,7 +443,7 @@ Partial Public Class J070112F画
         '広告費
         J001108.Text = StrConv(J001108.Text, VbStrConv.Narrow)
         ' Fields ending in 08, five fields.
-        If IsNumeric(J001108.Text) = False Then
+        If Decimal.TryParse(J001108.Text, Nothing) = False Then
             J001108.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -454,7 +454,7 @@ Partial Public Class J070112F画
         End If
 
         J001208.Text = StrConv(J001208.Text, VbStrConv.Narrow)
-        If IsNumeric(J001208.Text) = False Then
+        If Decimal.TryParse(J001208.Text, Nothing) = False Then
             J001208.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -465,7 +465,7 @@ Partial Public Class J070112F画
         End If
 
         J001408.Text = StrConv(J001408.Text, VbStrConv.Narrow)
-        If IsNumeric(J001408.Text) = False Then
+        If Decimal.TryParse(J001408.Text, Nothing) = False Then
             J001408.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -476,7 +476,7 @@ Partial Public Class J070112F画
         End If
 
         J001508.Text = StrConv(J001508.Text, VbStrConv.Narrow)
-        If IsNumeric(J001508.Text) = False Then
+        If Decimal.TryParse(J001508.Text, Nothing) = False Then
             J001508.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -487,7 +487,7 @@ Partial Public Class J070112F画
         End If
 
         J001608.Text = StrConv(J001608.Text, VbStrConv.Narrow)
-        If IsNumeric(J001608.Text) = False Then
+        If Decimal.TryParse(J001608.Text, Nothing) = False Then
             J001608.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -501,7 +501,7 @@ Partial Public Class J070112F画
         J001109.Text = StrConv(J001109.Text, VbStrConv.Narrow)
         ' Fields ending in 09, five fields. The three groups that follow have no heading comment
         ' of their own.
-        If IsNumeric(J001109.Text) = False Then
+        If Decimal.TryParse(J001109.Text, Nothing) = False Then
             J001109.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -512,7 +512,7 @@ Partial Public Class J070112F画
         End If
 
         J001209.Text = StrConv(J001209.Text, VbStrConv.Narrow)
-        If IsNumeric(J001209.Text) = False Then
+        If Decimal.TryParse(J001209.Text, Nothing) = False Then
             J001209.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -523,7 +523,7 @@ Partial Public Class J070112F画
         End If
 
         J001409.Text = StrConv(J001409.Text, VbStrConv.Narrow)
-        If IsNumeric(J001409.Text) = False Then
+        If Decimal.TryParse(J001409.Text, Nothing) = False Then
             J001409.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -534,7 +534,7 @@ Partial Public Class J070112F画
         End If
 
         J001509.Text = StrConv(J001509.Text, VbStrConv.Narrow)
-        If IsNumeric(J001509.Text) = False Then
+        If Decimal.TryParse(J001509.Text, Nothing) = False Then
             J001509.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -545,7 +545,7 @@ Partial Public Class J070112F画
         End If
 
         J001609.Text = StrConv(J001609.Text, VbStrConv.Narrow)
-        If IsNumeric(J001609.Text) = False Then
+        If Decimal.TryParse(J001609.Text, Nothing) = False Then
             J001609.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -558,7 +558,7 @@ Partial Public Class J070112F画
         ' Fields ending in 10, five fields, with no heading of their own. They are checked between
         ' the 09 and 11 fields.
         J001110.Text = StrConv(J001110.Text, VbStrConv.Narrow)
-        If IsNumeric(J001110.Text) = False Then
+        If Decimal.TryParse(J001110.Text, Nothing) = False Then
             J001110.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -569,7 +569,7 @@ Partial Public Class J070112F画
         End If
 
         J001210.Text = StrConv(J001210.Text, VbStrConv.Narrow)
-        If IsNumeric(J001210.Text) = False Then
+        If Decimal.TryParse(J001210.Text, Nothing) = False Then
             J001210.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -580,7 +580,7 @@ Partial Public Class J070112F画
         End If
 
         J001410.Text = StrConv(J001410.Text, VbStrConv.Narrow)
-        If IsNumeric(J001410.Text) = False Then
+        If Decimal.TryParse(J001410.Text, Nothing) = False Then
             J001410.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -591,7 +591,7 @@ Partial Public Class J070112F画
         End If
 
         J001510.Text = StrConv(J001510.Text, VbStrConv.Narrow)
-        If IsNumeric(J001510.Text) = False Then
+        If Decimal.TryParse(J001510.Text, Nothing) = False Then
             J001510.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -602,7 +602,7 @@ Partial Public Class J070112F画
         End If
 
         J001610.Text = StrConv(J001610.Text, VbStrConv.Narrow)
-        If IsNumeric(J001610.Text) = False Then
+        If Decimal.TryParse(J001610.Text, Nothing) = False Then
             J001610.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -614,7 +614,7 @@ Partial Public Class J070112F画
 
         ' Fields ending in 11, five fields, also with no heading.
         J001111.Text = StrConv(J001111.Text, VbStrConv.Narrow)
-        If IsNumeric(J001111.Text) = False Then
+        If Decimal.TryParse(J001111.Text, Nothing) = False Then
             J001111.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -625,7 +625,7 @@ Partial Public Class J070112F画
         End If
 
         J001211.Text = StrConv(J001211.Text, VbStrConv.Narrow)
-        If IsNumeric(J001211.Text) = False Then
+        If Decimal.TryParse(J001211.Text, Nothing) = False Then
             J001211.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -636,7 +636,7 @@ Partial Public Class J070112F画
         End If
 
         J001411.Text = StrConv(J001411.Text, VbStrConv.Narrow)
-        If IsNumeric(J001411.Text) = False Then
+        If Decimal.TryParse(J001411.Text, Nothing) = False Then
             J001411.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -647,7 +647,7 @@ Partial Public Class J070112F画
         End If
 
         J001511.Text = StrConv(J001511.Text, VbStrConv.Narrow)
-        If IsNumeric(J001511.Text) = False Then
+        If Decimal.TryParse(J001511.Text, Nothing) = False Then
             J001511.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -658,7 +658,7 @@ Partial Public Class J070112F画
         End If
 
         J001611.Text = StrConv(J001611.Text, VbStrConv.Narrow)
-        If IsNumeric(J001611.Text) = False Then
+        If Decimal.TryParse(J001611.Text, Nothing) = False Then
             J001611.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -671,7 +671,7 @@ Partial Public Class J070112F画
         ' Fields ending in 12, five fields, also with no heading. They are the last group before
         ' the heading above the 13 fields.
         J001112.Text = StrConv(J001112.Text, VbStrConv.Narrow)
-        If IsNumeric(J001112.Text) = False Then
+        If Decimal.TryParse(J001112.Text, Nothing) = False Then
             J001112.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -682,7 +682,7 @@ Partial Public Class J070112F画
         End If
 
         J001212.Text = StrConv(J001212.Text, VbStrConv.Narrow)
-        If IsNumeric(J001212.Text) = False Then
+        If Decimal.TryParse(J001212.Text, Nothing) = False Then
             J001212.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -693,7 +693,7 @@ Partial Public Class J070112F画
         End If
 
         J001412.Text = StrConv(J001412.Text, VbStrConv.Narrow)
-        If IsNumeric(J001412.Text) = False Then
+        If Decimal.TryParse(J001412.Text, Nothing) = False Then
             J001412.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -704,7 +704,7 @@ Partial Public Class J070112F画
         End If
 
         J001512.Text = StrConv(J001512.Text, VbStrConv.Narrow)
-        If IsNumeric(J001512.Text) = False Then
+        If Decimal.TryParse(J001512.Text, Nothing) = False Then
             J001512.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -715,7 +715,7 @@ Partial Public Class J070112F画
         End If
 
         J001612.Text = StrConv(J001612.Text, VbStrConv.Narrow)
-        If IsNumeric(J001612.Text) = False Then
+        If Decimal.TryParse(J001612.Text, Nothing) = False Then
             J001612.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -728,7 +728,7 @@ Partial Public Class J070112F画
         '預かり
         J001113.Text = StrConv(J001113.Text, VbStrConv.Narrow)
         ' Fields ending in 13, five fields.
-        If IsNumeric(J001113.Text) = False Then
+        If Decimal.TryParse(J001113.Text, Nothing) = False Then
             J001113.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -739,7 +739,7 @@ Partial Public Class J070112F画
         End If
 
         J001213.Text = StrConv(J001213.Text, VbStrConv.Narrow)
-        If IsNumeric(J001213.Text) = False Then
+        If Decimal.TryParse(J001213.Text, Nothing) = False Then
             J001213.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -750,7 +750,7 @@ Partial Public Class J070112F画
         End If
 
         J001413.Text = StrConv(J001413.Text, VbStrConv.Narrow)
-        If IsNumeric(J001413.Text) = False Then
+        If Decimal.TryParse(J001413.Text, Nothing) = False Then
             J001413.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -761,7 +761,7 @@ Partial Public Class J070112F画
         End If
 
         J001513.Text = StrConv(J001513.Text, VbStrConv.Narrow)
-        If IsNumeric(J001513.Text) = False Then
+        If Decimal.TryParse(J001513.Text, Nothing) = False Then
             J001513.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -772,7 +772,7 @@ Partial Public Class J070112F画
         End If
 
         J001613.Text = StrConv(J001613.Text, VbStrConv.Narrow)
-        If IsNumeric(J001613.Text) = False Then
+        If Decimal.TryParse(J001613.Text, Nothing) = False Then
             J001613.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -785,7 +785,7 @@ Partial Public Class J070112F画
         '保険料
         J001114.Text = StrConv(J001114.Text, VbStrConv.Narrow)
         ' Fields ending in 14, five fields.
-        If IsNumeric(J001114.Text) = False Then
+        If Decimal.TryParse(J001114.Text, Nothing) = False Then
             J001114.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -796,7 +796,7 @@ Partial Public Class J070112F画
         End If
 
         J001214.Text = StrConv(J001214.Text, VbStrConv.Narrow)
-        If IsNumeric(J001214.Text) = False Then
+        If Decimal.TryParse(J001214.Text, Nothing) = False Then
             J001214.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -807,7 +807,7 @@ Partial Public Class J070112F画
         End If
 
         J001414.Text = StrConv(J001414.Text, VbStrConv.Narrow)
-        If IsNumeric(J001414.Text) = False Then
+        If Decimal.TryParse(J001414.Text, Nothing) = False Then
             J001414.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -818,7 +818,7 @@ Partial Public Class J070112F画
         End If
 
         J001514.Text = StrConv(J001514.Text, VbStrConv.Narrow)
-        If IsNumeric(J001514.Text) = False Then
+        If Decimal.TryParse(J001514.Text, Nothing) = False Then
             J001514.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -829,7 +829,7 @@ Partial Public Class J070112F画
         End If
 
         J001614.Text = StrConv(J001614.Text, VbStrConv.Narrow)
-        If IsNumeric(J001614.Text) = False Then
+        If Decimal.TryParse(J001614.Text, Nothing) = False Then
             J001614.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -842,7 +842,7 @@ Partial Public Class J070112F画
         '返金及び雑損失
         J001115.Text = StrConv(J001115.Text, VbStrConv.Narrow)
         ' Fields ending in 15, five fields.
-        If IsNumeric(J001115.Text) = False Then
+        If Decimal.TryParse(J001115.Text, Nothing) = False Then
             J001115.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -853,7 +853,7 @@ Partial Public Class J070112F画
         End If
 
         J001215.Text = StrConv(J001215.Text, VbStrConv.Narrow)
-        If IsNumeric(J001215.Text) = False Then
+        If Decimal.TryParse(J001215.Text, Nothing) = False Then
             J001215.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -864,7 +864,7 @@ Partial Public Class J070112F画
         End If
 
         J001415.Text = StrConv(J001415.Text, VbStrConv.Narrow)
-        If IsNumeric(J001415.Text) = False Then
+        If Decimal.TryParse(J001415.Text, Nothing) = False Then
             J001415.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -875,7 +875,7 @@ Partial Public Class J070112F画
         End If
 
         J001515.Text = StrConv(J001515.Text, VbStrConv.Narrow)
-        If IsNumeric(J001515.Text) = False Then
+        If Decimal.TryParse(J001515.Text, Nothing) = False Then
             J001515.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -886,7 +886,7 @@ Partial Public Class J070112F画
         End If
 
         J001615.Text = StrConv(J001615.Text, VbStrConv.Narrow)
-        If IsNumeric(J001615.Text) = False Then
+        If Decimal.TryParse(J001615.Text, Nothing) = False Then
             J001615.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -899,7 +899,7 @@ Partial Public Class J070112F画
         '修理代
         J001116.Text = StrConv(J001116.Text, VbStrConv.Narrow)
         ' Fields ending in 16, five fields.
-        If IsNumeric(J001116.Text) = False Then
+        If Decimal.TryParse(J001116.Text, Nothing) = False Then
             J001116.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -910,7 +910,7 @@ Partial Public Class J070112F画
         End If
 
         J001216.Text = StrConv(J001216.Text, VbStrConv.Narrow)
-        If IsNumeric(J001216.Text) = False Then
+        If Decimal.TryParse(J001216.Text, Nothing) = False Then
             J001216.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -921,7 +921,7 @@ Partial Public Class J070112F画
         End If
 
         J001416.Text = StrConv(J001416.Text, VbStrConv.Narrow)
-        If IsNumeric(J001416.Text) = False Then
+        If Decimal.TryParse(J001416.Text, Nothing) = False Then
             J001416.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -932,7 +932,7 @@ Partial Public Class J070112F画
         End If
 
         J001516.Text = StrConv(J001516.Text, VbStrConv.Narrow)
-        If IsNumeric(J001516.Text) = False Then
+        If Decimal.TryParse(J001516.Text, Nothing) = False Then
             J001516.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -943,7 +943,7 @@ Partial Public Class J070112F画
         End If
 
         J001616.Text = StrConv(J001616.Text, VbStrConv.Narrow)
-        If IsNumeric(J001616.Text) = False Then
+        If Decimal.TryParse(J001616.Text, Nothing) = False Then
             J001616.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -956,7 +956,7 @@ Partial Public Class J070112F画
         '自家費
         J001117.Text = StrConv(J001117.Text, VbStrConv.Narrow)
         ' Fields ending in 17, five fields.
-        If IsNumeric(J001117.Text) = False Then
+        If Decimal.TryParse(J001117.Text, Nothing) = False Then
             J001117.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -967,7 +967,7 @@ Partial Public Class J070112F画
         End If
 
         J001217.Text = StrConv(J001217.Text, VbStrConv.Narrow)
-        If IsNumeric(J001217.Text) = False Then
+        If Decimal.TryParse(J001217.Text, Nothing) = False Then
             J001217.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -978,7 +978,7 @@ Partial Public Class J070112F画
         End If
 
         J001417.Text = StrConv(J001417.Text, VbStrConv.Narrow)
-        If IsNumeric(J001417.Text) = False Then
+        If Decimal.TryParse(J001417.Text, Nothing) = False Then
             J001417.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -989,7 +989,7 @@ Partial Public Class J070112F画
         End If
 
         J001517.Text = StrConv(J001517.Text, VbStrConv.Narrow)
-        If IsNumeric(J001517.Text) = False Then
+        If Decimal.TryParse(J001517.Text, Nothing) = False Then
             J001517.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1000,7 +1000,7 @@ Partial Public Class J070112F画
         End If
 
         J001617.Text = StrConv(J001617.Text, VbStrConv.Narrow)
-        If IsNumeric(J001617.Text) = False Then
+        If Decimal.TryParse(J001617.Text, Nothing) = False Then
             J001617.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1013,7 +1013,7 @@ Partial Public Class J070112F画
         '事務手数料
         J001118.Text = StrConv(J001118.Text, VbStrConv.Narrow)
         ' Fields ending in 18, five fields.
-        If IsNumeric(J001118.Text) = False Then
+        If Decimal.TryParse(J001118.Text, Nothing) = False Then
             J001118.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1024,7 +1024,7 @@ Partial Public Class J070112F画
         End If
 
         J001218.Text = StrConv(J001218.Text, VbStrConv.Narrow)
-        If IsNumeric(J001218.Text) = False Then
+        If Decimal.TryParse(J001218.Text, Nothing) = False Then
             J001218.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1035,7 +1035,7 @@ Partial Public Class J070112F画
         End If
 
         J001418.Text = StrConv(J001418.Text, VbStrConv.Narrow)
-        If IsNumeric(J001418.Text) = False Then
+        If Decimal.TryParse(J001418.Text, Nothing) = False Then
             J001418.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1046,7 +1046,7 @@ Partial Public Class J070112F画
         End If
 
         J001518.Text = StrConv(J001518.Text, VbStrConv.Narrow)
-        If IsNumeric(J001518.Text) = False Then
+        If Decimal.TryParse(J001518.Text, Nothing) = False Then
             J001518.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1057,7 +1057,7 @@ Partial Public Class J070112F画
         End If
 
         J001618.Text = StrConv(J001618.Text, VbStrConv.Narrow)
-        If IsNumeric(J001618.Text) = False Then
+        If Decimal.TryParse(J001618.Text, Nothing) = False Then
             J001618.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1070,7 +1070,7 @@ Partial Public Class J070112F画
         '外注費
         J001119.Text = StrConv(J001119.Text, VbStrConv.Narrow)
         ' Fields ending in 19, five fields.
-        If IsNumeric(J001119.Text) = False Then
+        If Decimal.TryParse(J001119.Text, Nothing) = False Then
             J001119.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1081,7 +1081,7 @@ Partial Public Class J070112F画
         End If
 
         J001219.Text = StrConv(J001219.Text, VbStrConv.Narrow)
-        If IsNumeric(J001219.Text) = False Then
+        If Decimal.TryParse(J001219.Text, Nothing) = False Then
             J001219.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1092,7 +1092,7 @@ Partial Public Class J070112F画
         End If
 
         J001419.Text = StrConv(J001419.Text, VbStrConv.Narrow)
-        If IsNumeric(J001419.Text) = False Then
+        If Decimal.TryParse(J001419.Text, Nothing) = False Then
             J001419.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1103,7 +1103,7 @@ Partial Public Class J070112F画
         End If
 
         J001519.Text = StrConv(J001519.Text, VbStrConv.Narrow)
-        If IsNumeric(J001519.Text) = False Then
+        If Decimal.TryParse(J001519.Text, Nothing) = False Then
             J001519.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1114,7 +1114,7 @@ Partial Public Class J070112F画
         End If
 
         J001619.Text = StrConv(J001619.Text, VbStrConv.Narrow)
-        If IsNumeric(J001619.Text) = False Then
+        If Decimal.TryParse(J001619.Text, Nothing) = False Then
             J001619.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1127,7 +1127,7 @@ Partial Public Class J070112F画
         '払渡手数料
         J001120.Text = StrConv(J001120.Text, VbStrConv.Narrow)
         ' Fields ending in 20, five fields.
-        If IsNumeric(J001120.Text) = False Then
+        If Decimal.TryParse(J001120.Text, Nothing) = False Then
             J001120.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1138,7 +1138,7 @@ Partial Public Class J070112F画
         End If
 
         J001220.Text = StrConv(J001220.Text, VbStrConv.Narrow)
-        If IsNumeric(J001220.Text) = False Then
+        If Decimal.TryParse(J001220.Text, Nothing) = False Then
             J001220.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1149,7 +1149,7 @@ Partial Public Class J070112F画
         End If
 
         J001420.Text = StrConv(J001420.Text, VbStrConv.Narrow)
-        If IsNumeric(J001420.Text) = False Then
+        If Decimal.TryParse(J001420.Text, Nothing) = False Then
             J001420.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1160,7 +1160,7 @@ Partial Public Class J070112F画
         End If
 
         J001520.Text = StrConv(J001520.Text, VbStrConv.Narrow)
-        If IsNumeric(J001520.Text) = False Then
+        If Decimal.TryParse(J001520.Text, Nothing) = False Then
             J001520.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1171,7 +1171,7 @@ Partial Public Class J070112F画
         End If
 
         J001620.Text = StrConv(J001620.Text, VbStrConv.Narrow)
-        If IsNumeric(J001620.Text) = False Then
+        If Decimal.TryParse(J001620.Text, Nothing) = False Then
             J001620.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1184,7 +1184,7 @@ Partial Public Class J070112F画
         '残紙の残
         J001121.Text = StrConv(J001121.Text, VbStrConv.Narrow)
         ' Fields ending in 21, five fields.
-        If IsNumeric(J001121.Text) = False Then
+        If Decimal.TryParse(J001121.Text, Nothing) = False Then
             J001121.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1195,7 +1195,7 @@ Partial Public Class J070112F画
         End If
 
         J001221.Text = StrConv(J001221.Text, VbStrConv.Narrow)
-        If IsNumeric(J001221.Text) = False Then
+        If Decimal.TryParse(J001221.Text, Nothing) = False Then
             J001221.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1206,7 +1206,7 @@ Partial Public Class J070112F画
         End If
 
         J001421.Text = StrConv(J001421.Text, VbStrConv.Narrow)
-        If IsNumeric(J001421.Text) = False Then
+        If Decimal.TryParse(J001421.Text, Nothing) = False Then
             J001421.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1217,7 +1217,7 @@ Partial Public Class J070112F画
         End If
 
         J001521.Text = StrConv(J001521.Text, VbStrConv.Narrow)
-        If IsNumeric(J001521.Text) = False Then
+        If Decimal.TryParse(J001521.Text, Nothing) = False Then
             J001521.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1228,7 +1228,7 @@ Partial Public Class J070112F画
         End If
 
         J001621.Text = StrConv(J001621.Text, VbStrConv.Narrow)
-        If IsNumeric(J001621.Text) = False Then
+        If Decimal.TryParse(J001621.Text, Nothing) = False Then
             J001621.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1241,7 +1241,7 @@ Partial Public Class J070112F画
         '通信省
         J001122.Text = StrConv(J001122.Text, VbStrConv.Narrow)
         ' Fields ending in 22, five fields. The next two groups carry no heading.
-        If IsNumeric(J001122.Text) = False Then
+        If Decimal.TryParse(J001122.Text, Nothing) = False Then
             J001122.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1252,7 +1252,7 @@ Partial Public Class J070112F画
         End If
 
         J001222.Text = StrConv(J001222.Text, VbStrConv.Narrow)
-        If IsNumeric(J001222.Text) = False Then
+        If Decimal.TryParse(J001222.Text, Nothing) = False Then
             J001222.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1263,7 +1263,7 @@ Partial Public Class J070112F画
         End If
 
         J001422.Text = StrConv(J001422.Text, VbStrConv.Narrow)
-        If IsNumeric(J001422.Text) = False Then
+        If Decimal.TryParse(J001422.Text, Nothing) = False Then
             J001422.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1274,7 +1274,7 @@ Partial Public Class J070112F画
         End If
 
         J001522.Text = StrConv(J001522.Text, VbStrConv.Narrow)
-        If IsNumeric(J001522.Text) = False Then
+        If Decimal.TryParse(J001522.Text, Nothing) = False Then
             J001522.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1285,7 +1285,7 @@ Partial Public Class J070112F画
         End If
 
         J001622.Text = StrConv(J001622.Text, VbStrConv.Narrow)
-        If IsNumeric(J001622.Text) = False Then
+        If Decimal.TryParse(J001622.Text, Nothing) = False Then
             J001622.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1297,7 +1297,7 @@ Partial Public Class J070112F画
 
         ' Fields ending in 23, five fields, with no heading of their own.
         J001123.Text = StrConv(J001123.Text, VbStrConv.Narrow)
-        If IsNumeric(J001123.Text) = False Then
+        If Decimal.TryParse(J001123.Text, Nothing) = False Then
             J001123.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1308,7 +1308,7 @@ Partial Public Class J070112F画
         End If
 
         J001223.Text = StrConv(J001223.Text, VbStrConv.Narrow)
-        If IsNumeric(J001223.Text) = False Then
+        If Decimal.TryParse(J001223.Text, Nothing) = False Then
             J001223.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1319,7 +1319,7 @@ Partial Public Class J070112F画
         End If
 
         J001423.Text = StrConv(J001423.Text, VbStrConv.Narrow)
-        If IsNumeric(J001423.Text) = False Then
+        If Decimal.TryParse(J001423.Text, Nothing) = False Then
             J001423.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1330,7 +1330,7 @@ Partial Public Class J070112F画
         End If
 
         J001523.Text = StrConv(J001523.Text, VbStrConv.Narrow)
-        If IsNumeric(J001523.Text) = False Then
+        If Decimal.TryParse(J001523.Text, Nothing) = False Then
             J001523.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1341,7 +1341,7 @@ Partial Public Class J070112F画
         End If
 
         J001623.Text = StrConv(J001623.Text, VbStrConv.Narrow)
-        If IsNumeric(J001623.Text) = False Then
+        If Decimal.TryParse(J001623.Text, Nothing) = False Then
             J001623.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1353,7 +1353,7 @@ Partial Public Class J070112F画
 
         ' Fields ending in 24, five fields, with no heading of their own.
         J001124.Text = StrConv(J001124.Text, VbStrConv.Narrow)
-        If IsNumeric(J001124.Text) = False Then
+        If Decimal.TryParse(J001124.Text, Nothing) = False Then
             J001124.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1364,7 +1364,7 @@ Partial Public Class J070112F画
         End If
 
         J001224.Text = StrConv(J001224.Text, VbStrConv.Narrow)
-        If IsNumeric(J001224.Text) = False Then
+        If Decimal.TryParse(J001224.Text, Nothing) = False Then
             J001224.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1375,7 +1375,7 @@ Partial Public Class J070112F画
         End If
 
         J001424.Text = StrConv(J001424.Text, VbStrConv.Narrow)
-        If IsNumeric(J001424.Text) = False Then
+        If Decimal.TryParse(J001424.Text, Nothing) = False Then
             J001424.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1386,7 +1386,7 @@ Partial Public Class J070112F画
         End If
 
         J001524.Text = StrConv(J001524.Text, VbStrConv.Narrow)
-        If IsNumeric(J001524.Text) = False Then
+        If Decimal.TryParse(J001524.Text, Nothing) = False Then
             J001524.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1397,7 +1397,7 @@ Partial Public Class J070112F画
         End If
 
         J001624.Text = StrConv(J001624.Text, VbStrConv.Narrow)
-        If IsNumeric(J001624.Text) = False Then
+        If Decimal.TryParse(J001624.Text, Nothing) = False Then
             J001624.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1410,7 +1410,7 @@ Partial Public Class J070112F画
         '手数料
         J001125.Text = StrConv(J001125.Text, VbStrConv.Narrow)
         ' Fields ending in 25, five fields.
-        If IsNumeric(J001125.Text) = False Then
+        If Decimal.TryParse(J001125.Text, Nothing) = False Then
             J001125.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1421,7 +1421,7 @@ Partial Public Class J070112F画
         End If
 
         J001225.Text = StrConv(J001225.Text, VbStrConv.Narrow)
-        If IsNumeric(J001225.Text) = False Then
+        If Decimal.TryParse(J001225.Text, Nothing) = False Then
             J001225.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1432,7 +1432,7 @@ Partial Public Class J070112F画
         End If
 
         J001425.Text = StrConv(J001425.Text, VbStrConv.Narrow)
-        If IsNumeric(J001425.Text) = False Then
+        If Decimal.TryParse(J001425.Text, Nothing) = False Then
             J001425.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1443,7 +1443,7 @@ Partial Public Class J070112F画
         End If
 
         J001525.Text = StrConv(J001525.Text, VbStrConv.Narrow)
-        If IsNumeric(J001525.Text) = False Then
+        If Decimal.TryParse(J001525.Text, Nothing) = False Then
             J001525.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1454,7 +1454,7 @@ Partial Public Class J070112F画
         End If
 
         J001625.Text = StrConv(J001625.Text, VbStrConv.Narrow)
-        If IsNumeric(J001625.Text) = False Then
+        If Decimal.TryParse(J001625.Text, Nothing) = False Then
             J001625.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1468,7 +1468,7 @@ Partial Public Class J070112F画
         J001126.Text = StrConv(J001126.Text, VbStrConv.Narrow)
         ' Fields ending in 26, five fields. The later heading above the 36 fields uses the same
         ' name with a suffix, but those are separate controls.
-        If IsNumeric(J001126.Text) = False Then
+        If Decimal.TryParse(J001126.Text, Nothing) = False Then
             J001126.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1479,7 +1479,7 @@ Partial Public Class J070112F画
         End If
 
         J001226.Text = StrConv(J001226.Text, VbStrConv.Narrow)
-        If IsNumeric(J001226.Text) = False Then
+        If Decimal.TryParse(J001226.Text, Nothing) = False Then
             J001226.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1490,7 +1490,7 @@ Partial Public Class J070112F画
         End If
 
         J001426.Text = StrConv(J001426.Text, VbStrConv.Narrow)
-        If IsNumeric(J001426.Text) = False Then
+        If Decimal.TryParse(J001426.Text, Nothing) = False Then
             J001426.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1501,7 +1501,7 @@ Partial Public Class J070112F画
         End If
 
         J001526.Text = StrConv(J001526.Text, VbStrConv.Narrow)
-        If IsNumeric(J001526.Text) = False Then
+        If Decimal.TryParse(J001526.Text, Nothing) = False Then
             J001526.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1512,7 +1512,7 @@ Partial Public Class J070112F画
         End If
 
         J001626.Text = StrConv(J001626.Text, VbStrConv.Narrow)
-        If IsNumeric(J001626.Text) = False Then
+        If Decimal.TryParse(J001626.Text, Nothing) = False Then
             J001626.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1525,7 +1525,7 @@ Partial Public Class J070112F画
         'タイヤ費
         J001127.Text = StrConv(J001127.Text, VbStrConv.Narrow)
         ' Fields ending in 27, five fields.
-        If IsNumeric(J001127.Text) = False Then
+        If Decimal.TryParse(J001127.Text, Nothing) = False Then
             J001127.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1536,7 +1536,7 @@ Partial Public Class J070112F画
         End If
 
         J001227.Text = StrConv(J001227.Text, VbStrConv.Narrow)
-        If IsNumeric(J001227.Text) = False Then
+        If Decimal.TryParse(J001227.Text, Nothing) = False Then
             J001227.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1547,7 +1547,7 @@ Partial Public Class J070112F画
         End If
 
         J001427.Text = StrConv(J001427.Text, VbStrConv.Narrow)
-        If IsNumeric(J001427.Text) = False Then
+        If Decimal.TryParse(J001427.Text, Nothing) = False Then
             J001427.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1558,7 +1558,7 @@ Partial Public Class J070112F画
         End If
 
         J001527.Text = StrConv(J001527.Text, VbStrConv.Narrow)
-        If IsNumeric(J001527.Text) = False Then
+        If Decimal.TryParse(J001527.Text, Nothing) = False Then
             J001527.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1569,7 +1569,7 @@ Partial Public Class J070112F画
         End If
 
         J001627.Text = StrConv(J001627.Text, VbStrConv.Narrow)
-        If IsNumeric(J001627.Text) = False Then
+        If Decimal.TryParse(J001627.Text, Nothing) = False Then
             J001627.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1582,7 +1582,7 @@ Partial Public Class J070112F画
         '入庫費
         J001128.Text = StrConv(J001128.Text, VbStrConv.Narrow)
         ' Fields ending in 28, five fields.
-        If IsNumeric(J001128.Text) = False Then
+        If Decimal.TryParse(J001128.Text, Nothing) = False Then
             J001128.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1593,7 +1593,7 @@ Partial Public Class J070112F画
         End If
 
         J001228.Text = StrConv(J001228.Text, VbStrConv.Narrow)
-        If IsNumeric(J001228.Text) = False Then
+        If Decimal.TryParse(J001228.Text, Nothing) = False Then
             J001228.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1604,7 +1604,7 @@ Partial Public Class J070112F画
         End If
 
         J001428.Text = StrConv(J001428.Text, VbStrConv.Narrow)
-        If IsNumeric(J001428.Text) = False Then
+        If Decimal.TryParse(J001428.Text, Nothing) = False Then
             J001428.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1615,7 +1615,7 @@ Partial Public Class J070112F画
         End If
 
         J001528.Text = StrConv(J001528.Text, VbStrConv.Narrow)
-        If IsNumeric(J001528.Text) = False Then
+        If Decimal.TryParse(J001528.Text, Nothing) = False Then
             J001528.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1626,7 +1626,7 @@ Partial Public Class J070112F画
         End If
 
         J001628.Text = StrConv(J001628.Text, VbStrConv.Narrow)
-        If IsNumeric(J001628.Text) = False Then
+        If Decimal.TryParse(J001628.Text, Nothing) = False Then
             J001628.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1639,7 +1639,7 @@ Partial Public Class J070112F画
         '不動費
         J001129.Text = StrConv(J001129.Text, VbStrConv.Narrow)
         ' Fields ending in 29, five fields.
-        If IsNumeric(J001129.Text) = False Then
+        If Decimal.TryParse(J001129.Text, Nothing) = False Then
             J001129.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1650,7 +1650,7 @@ Partial Public Class J070112F画
         End If
 
         J001229.Text = StrConv(J001229.Text, VbStrConv.Narrow)
-        If IsNumeric(J001229.Text) = False Then
+        If Decimal.TryParse(J001229.Text, Nothing) = False Then
             J001229.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1661,7 +1661,7 @@ Partial Public Class J070112F画
         End If
 
         J001429.Text = StrConv(J001429.Text, VbStrConv.Narrow)
-        If IsNumeric(J001429.Text) = False Then
+        If Decimal.TryParse(J001429.Text, Nothing) = False Then
             J001429.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1672,7 +1672,7 @@ Partial Public Class J070112F画
         End If
 
         J001529.Text = StrConv(J001529.Text, VbStrConv.Narrow)
-        If IsNumeric(J001529.Text) = False Then
+        If Decimal.TryParse(J001529.Text, Nothing) = False Then
             J001529.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1683,7 +1683,7 @@ Partial Public Class J070112F画
         End If
 
         J001629.Text = StrConv(J001629.Text, VbStrConv.Narrow)
-        If IsNumeric(J001629.Text) = False Then
+        If Decimal.TryParse(J001629.Text, Nothing) = False Then
             J001629.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1696,7 +1696,7 @@ Partial Public Class J070112F画
         '車検料
         J001130.Text = StrConv(J001130.Text, VbStrConv.Narrow)
         ' Fields ending in 30, five fields. This is the last group that includes a J0016xx field.
-        If IsNumeric(J001130.Text) = False Then
+        If Decimal.TryParse(J001130.Text, Nothing) = False Then
             J001130.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1707,7 +1707,7 @@ Partial Public Class J070112F画
         End If
 
         J001230.Text = StrConv(J001230.Text, VbStrConv.Narrow)
-        If IsNumeric(J001230.Text) = False Then
+        If Decimal.TryParse(J001230.Text, Nothing) = False Then
             J001230.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1718,7 +1718,7 @@ Partial Public Class J070112F画
         End If
 
         J001430.Text = StrConv(J001430.Text, VbStrConv.Narrow)
-        If IsNumeric(J001430.Text) = False Then
+        If Decimal.TryParse(J001430.Text, Nothing) = False Then
             J001430.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1729,7 +1729,7 @@ Partial Public Class J070112F画
         End If
 
         J001530.Text = StrConv(J001530.Text, VbStrConv.Narrow)
-        If IsNumeric(J001530.Text) = False Then
+        If Decimal.TryParse(J001530.Text, Nothing) = False Then
             J001530.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1740,7 +1740,7 @@ Partial Public Class J070112F画
         End If
 
         J001630.Text = StrConv(J001630.Text, VbStrConv.Narrow)
-        If IsNumeric(J001630.Text) = False Then
+        If Decimal.TryParse(J001630.Text, Nothing) = False Then
             J001630.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1754,7 +1754,7 @@ Partial Public Class J070112F画
         J001131.Text = StrConv(J001131.Text, VbStrConv.Narrow)
         ' From the 31 fields onward each group has only four fields, J0011xx, J0012xx, J0014xx and
         ' J0015xx. No J0016xx field with a suffix of 31 or above is checked or reformatted.
-        If IsNumeric(J001131.Text) = False Then
+        If Decimal.TryParse(J001131.Text, Nothing) = False Then
             J001131.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1765,7 +1765,7 @@ Partial Public Class J070112F画
         End If
 
         J001231.Text = StrConv(J001231.Text, VbStrConv.Narrow)
-        If IsNumeric(J001231.Text) = False Then
+        If Decimal.TryParse(J001231.Text, Nothing) = False Then
             J001231.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1776,7 +1776,7 @@ Partial Public Class J070112F画
         End If
 
         J001431.Text = StrConv(J001431.Text, VbStrConv.Narrow)
-        If IsNumeric(J001431.Text) = False Then
+        If Decimal.TryParse(J001431.Text, Nothing) = False Then
             J001431.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1787,7 +1787,7 @@ Partial Public Class J070112F画
         End If
 
         J001531.Text = StrConv(J001531.Text, VbStrConv.Narrow)
-        If IsNumeric(J001531.Text) = False Then
+        If Decimal.TryParse(J001531.Text, Nothing) = False Then
             J001531.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1800,7 +1800,7 @@ Partial Public Class J070112F画
         '債権死
         J001132.Text = StrConv(J001132.Text, VbStrConv.Narrow)
         ' Fields ending in 32, four fields.
-        If IsNumeric(J001132.Text) = False Then
+        If Decimal.TryParse(J001132.Text, Nothing) = False Then
             J001132.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1811,7 +1811,7 @@ Partial Public Class J070112F画
         End If
 
         J001232.Text = StrConv(J001232.Text, VbStrConv.Narrow)
-        If IsNumeric(J001232.Text) = False Then
+        If Decimal.TryParse(J001232.Text, Nothing) = False Then
             J001232.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1822,7 +1822,7 @@ Partial Public Class J070112F画
         End If
 
         J001432.Text = StrConv(J001432.Text, VbStrConv.Narrow)
-        If IsNumeric(J001432.Text) = False Then
+        If Decimal.TryParse(J001432.Text, Nothing) = False Then
             J001432.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1833,7 +1833,7 @@ Partial Public Class J070112F画
         End If
 
         J001532.Text = StrConv(J001532.Text, VbStrConv.Narrow)
-        If IsNumeric(J001532.Text) = False Then
+        If Decimal.TryParse(J001532.Text, Nothing) = False Then
             J001532.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1846,7 +1846,7 @@ Partial Public Class J070112F画
         '行政書士
         J001133.Text = StrConv(J001133.Text, VbStrConv.Narrow)
         ' Fields ending in 33, four fields.
-        If IsNumeric(J001133.Text) = False Then
+        If Decimal.TryParse(J001133.Text, Nothing) = False Then
             J001133.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1857,7 +1857,7 @@ Partial Public Class J070112F画
         End If
 
         J001233.Text = StrConv(J001233.Text, VbStrConv.Narrow)
-        If IsNumeric(J001233.Text) = False Then
+        If Decimal.TryParse(J001233.Text, Nothing) = False Then
             J001233.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1868,7 +1868,7 @@ Partial Public Class J070112F画
         End If
 
         J001433.Text = StrConv(J001433.Text, VbStrConv.Narrow)
-        If IsNumeric(J001433.Text) = False Then
+        If Decimal.TryParse(J001433.Text, Nothing) = False Then
             J001433.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1879,7 +1879,7 @@ Partial Public Class J070112F画
         End If
 
         J001533.Text = StrConv(J001533.Text, VbStrConv.Narrow)
-        If IsNumeric(J001533.Text) = False Then
+        If Decimal.TryParse(J001533.Text, Nothing) = False Then
             J001533.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1892,7 +1892,7 @@ Partial Public Class J070112F画
         '修理調達代
         J001134.Text = StrConv(J001134.Text, VbStrConv.Narrow)
         ' Fields ending in 34, four fields.
-        If IsNumeric(J001134.Text) = False Then
+        If Decimal.TryParse(J001134.Text, Nothing) = False Then
             J001134.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1903,7 +1903,7 @@ Partial Public Class J070112F画
         End If
 
         J001234.Text = StrConv(J001234.Text, VbStrConv.Narrow)
-        If IsNumeric(J001234.Text) = False Then
+        If Decimal.TryParse(J001234.Text, Nothing) = False Then
             J001234.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1914,7 +1914,7 @@ Partial Public Class J070112F画
         End If
 
         J001434.Text = StrConv(J001434.Text, VbStrConv.Narrow)
-        If IsNumeric(J001434.Text) = False Then
+        If Decimal.TryParse(J001434.Text, Nothing) = False Then
             J001434.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1925,7 +1925,7 @@ Partial Public Class J070112F画
         End If
 
         J001534.Text = StrConv(J001534.Text, VbStrConv.Narrow)
-        If IsNumeric(J001534.Text) = False Then
+        If Decimal.TryParse(J001534.Text, Nothing) = False Then
             J001534.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1938,7 +1938,7 @@ Partial Public Class J070112F画
         '売掛金整理
         J001135.Text = StrConv(J001135.Text, VbStrConv.Narrow)
         ' Fields ending in 35, four fields.
-        If IsNumeric(J001135.Text) = False Then
+        If Decimal.TryParse(J001135.Text, Nothing) = False Then
             J001135.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1949,7 +1949,7 @@ Partial Public Class J070112F画
         End If
 
         J001235.Text = StrConv(J001235.Text, VbStrConv.Narrow)
-        If IsNumeric(J001235.Text) = False Then
+        If Decimal.TryParse(J001235.Text, Nothing) = False Then
             J001235.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1960,7 +1960,7 @@ Partial Public Class J070112F画
         End If
 
         J001435.Text = StrConv(J001435.Text, VbStrConv.Narrow)
-        If IsNumeric(J001435.Text) = False Then
+        If Decimal.TryParse(J001435.Text, Nothing) = False Then
             J001435.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1971,7 +1971,7 @@ Partial Public Class J070112F画
         End If
 
         J001535.Text = StrConv(J001535.Text, VbStrConv.Narrow)
-        If IsNumeric(J001535.Text) = False Then
+        If Decimal.TryParse(J001535.Text, Nothing) = False Then
             J001535.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1984,7 +1984,7 @@ Partial Public Class J070112F画
         '求償費(未収)
         J001136.Text = StrConv(J001136.Text, VbStrConv.Narrow)
         ' Fields ending in 36, four fields.
-        If IsNumeric(J001136.Text) = False Then
+        If Decimal.TryParse(J001136.Text, Nothing) = False Then
             J001136.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -1995,7 +1995,7 @@ Partial Public Class J070112F画
         End If
 
         J001236.Text = StrConv(J001236.Text, VbStrConv.Narrow)
-        If IsNumeric(J001236.Text) = False Then
+        If Decimal.TryParse(J001236.Text, Nothing) = False Then
             J001236.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2006,7 +2006,7 @@ Partial Public Class J070112F画
         End If
 
         J001436.Text = StrConv(J001436.Text, VbStrConv.Narrow)
-        If IsNumeric(J001436.Text) = False Then
+        If Decimal.TryParse(J001436.Text, Nothing) = False Then
             J001436.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2017,7 +2017,7 @@ Partial Public Class J070112F画
         End If
 
         J001536.Text = StrConv(J001536.Text, VbStrConv.Narrow)
-        If IsNumeric(J001536.Text) = False Then
+        If Decimal.TryParse(J001536.Text, Nothing) = False Then
             J001536.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2031,7 +2031,7 @@ Partial Public Class J070112F画
         J001137.Text = StrConv(J001137.Text, VbStrConv.Narrow)
         ' Fields ending in 37, four fields. The same heading text appears again above the 46
         ' fields; the two groups are separate controls checked at separate points.
-        If IsNumeric(J001137.Text) = False Then
+        If Decimal.TryParse(J001137.Text, Nothing) = False Then
             J001137.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2042,7 +2042,7 @@ Partial Public Class J070112F画
         End If
 
         J001237.Text = StrConv(J001237.Text, VbStrConv.Narrow)
-        If IsNumeric(J001237.Text) = False Then
+        If Decimal.TryParse(J001237.Text, Nothing) = False Then
             J001237.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2053,7 +2053,7 @@ Partial Public Class J070112F画
         End If
 
         J001437.Text = StrConv(J001437.Text, VbStrConv.Narrow)
-        If IsNumeric(J001437.Text) = False Then
+        If Decimal.TryParse(J001437.Text, Nothing) = False Then
             J001437.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2064,7 +2064,7 @@ Partial Public Class J070112F画
         End If
 
         J001537.Text = StrConv(J001537.Text, VbStrConv.Narrow)
-        If IsNumeric(J001537.Text) = False Then
+        If Decimal.TryParse(J001537.Text, Nothing) = False Then
             J001537.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2076,7 +2076,7 @@ Partial Public Class J070112F画
 
         ' Fields ending in 38, four fields, with no heading of their own.
         J001138.Text = StrConv(J001138.Text, VbStrConv.Narrow)
-        If IsNumeric(J001138.Text) = False Then
+        If Decimal.TryParse(J001138.Text, Nothing) = False Then
             J001138.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2087,7 +2087,7 @@ Partial Public Class J070112F画
         End If
 
         J001238.Text = StrConv(J001238.Text, VbStrConv.Narrow)
-        If IsNumeric(J001238.Text) = False Then
+        If Decimal.TryParse(J001238.Text, Nothing) = False Then
             J001238.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2098,7 +2098,7 @@ Partial Public Class J070112F画
         End If
 
         J001438.Text = StrConv(J001438.Text, VbStrConv.Narrow)
-        If IsNumeric(J001438.Text) = False Then
+        If Decimal.TryParse(J001438.Text, Nothing) = False Then
             J001438.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2109,7 +2109,7 @@ Partial Public Class J070112F画
         End If
 
         J001538.Text = StrConv(J001538.Text, VbStrConv.Narrow)
-        If IsNumeric(J001538.Text) = False Then
+        If Decimal.TryParse(J001538.Text, Nothing) = False Then
             J001538.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2122,7 +2122,7 @@ Partial Public Class J070112F画
         '予を留
         J001139.Text = StrConv(J001139.Text, VbStrConv.Narrow)
         ' Fields ending in 39, four fields.
-        If IsNumeric(J001139.Text) = False Then
+        If Decimal.TryParse(J001139.Text, Nothing) = False Then
             J001139.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2133,7 +2133,7 @@ Partial Public Class J070112F画
         End If
 
         J001239.Text = StrConv(J001239.Text, VbStrConv.Narrow)
-        If IsNumeric(J001239.Text) = False Then
+        If Decimal.TryParse(J001239.Text, Nothing) = False Then
             J001239.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2144,7 +2144,7 @@ Partial Public Class J070112F画
         End If
 
         J001439.Text = StrConv(J001439.Text, VbStrConv.Narrow)
-        If IsNumeric(J001439.Text) = False Then
+        If Decimal.TryParse(J001439.Text, Nothing) = False Then
             J001439.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2155,7 +2155,7 @@ Partial Public Class J070112F画
         End If
 
         J001539.Text = StrConv(J001539.Text, VbStrConv.Narrow)
-        If IsNumeric(J001539.Text) = False Then
+        If Decimal.TryParse(J001539.Text, Nothing) = False Then
             J001539.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2168,7 +2168,7 @@ Partial Public Class J070112F画
         '変換料
         J001140.Text = StrConv(J001140.Text, VbStrConv.Narrow)
         ' Fields ending in 40, four fields.
-        If IsNumeric(J001140.Text) = False Then
+        If Decimal.TryParse(J001140.Text, Nothing) = False Then
             J001140.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2179,7 +2179,7 @@ Partial Public Class J070112F画
         End If
 
         J001240.Text = StrConv(J001240.Text, VbStrConv.Narrow)
-        If IsNumeric(J001240.Text) = False Then
+        If Decimal.TryParse(J001240.Text, Nothing) = False Then
             J001240.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2190,7 +2190,7 @@ Partial Public Class J070112F画
         End If
 
         J001440.Text = StrConv(J001440.Text, VbStrConv.Narrow)
-        If IsNumeric(J001440.Text) = False Then
+        If Decimal.TryParse(J001440.Text, Nothing) = False Then
             J001440.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2201,7 +2201,7 @@ Partial Public Class J070112F画
         End If
 
         J001540.Text = StrConv(J001540.Text, VbStrConv.Narrow)
-        If IsNumeric(J001540.Text) = False Then
+        If Decimal.TryParse(J001540.Text, Nothing) = False Then
             J001540.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2214,7 +2214,7 @@ Partial Public Class J070112F画
         '郵便料金
         J001141.Text = StrConv(J001141.Text, VbStrConv.Narrow)
         ' Fields ending in 41, four fields.
-        If IsNumeric(J001141.Text) = False Then
+        If Decimal.TryParse(J001141.Text, Nothing) = False Then
             J001141.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2225,7 +2225,7 @@ Partial Public Class J070112F画
         End If
 
         J001241.Text = StrConv(J001241.Text, VbStrConv.Narrow)
-        If IsNumeric(J001241.Text) = False Then
+        If Decimal.TryParse(J001241.Text, Nothing) = False Then
             J001241.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2236,7 +2236,7 @@ Partial Public Class J070112F画
         End If
 
         J001441.Text = StrConv(J001441.Text, VbStrConv.Narrow)
-        If IsNumeric(J001441.Text) = False Then
+        If Decimal.TryParse(J001441.Text, Nothing) = False Then
             J001441.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2247,7 +2247,7 @@ Partial Public Class J070112F画
         End If
 
         J001541.Text = StrConv(J001541.Text, VbStrConv.Narrow)
-        If IsNumeric(J001541.Text) = False Then
+        If Decimal.TryParse(J001541.Text, Nothing) = False Then
             J001541.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2259,7 +2259,7 @@ Partial Public Class J070112F画
 
         ' Fields ending in 42, four fields, with no heading of their own.
         J001142.Text = StrConv(J001142.Text, VbStrConv.Narrow)
-        If IsNumeric(J001142.Text) = False Then
+        If Decimal.TryParse(J001142.Text, Nothing) = False Then
             J001142.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2270,7 +2270,7 @@ Partial Public Class J070112F画
         End If
 
         J001242.Text = StrConv(J001242.Text, VbStrConv.Narrow)
-        If IsNumeric(J001242.Text) = False Then
+        If Decimal.TryParse(J001242.Text, Nothing) = False Then
             J001242.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2281,7 +2281,7 @@ Partial Public Class J070112F画
         End If
 
         J001442.Text = StrConv(J001442.Text, VbStrConv.Narrow)
-        If IsNumeric(J001442.Text) = False Then
+        If Decimal.TryParse(J001442.Text, Nothing) = False Then
             J001442.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2292,7 +2292,7 @@ Partial Public Class J070112F画
         End If
 
         J001542.Text = StrConv(J001542.Text, VbStrConv.Narrow)
-        If IsNumeric(J001542.Text) = False Then
+        If Decimal.TryParse(J001542.Text, Nothing) = False Then
             J001542.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2305,7 +2305,7 @@ Partial Public Class J070112F画
         '共通
         J001143.Text = StrConv(J001143.Text, VbStrConv.Narrow)
         ' Fields ending in 43, four fields.
-        If IsNumeric(J001143.Text) = False Then
+        If Decimal.TryParse(J001143.Text, Nothing) = False Then
             J001143.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2316,7 +2316,7 @@ Partial Public Class J070112F画
         End If
 
         J001243.Text = StrConv(J001243.Text, VbStrConv.Narrow)
-        If IsNumeric(J001243.Text) = False Then
+        If Decimal.TryParse(J001243.Text, Nothing) = False Then
             J001243.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2327,7 +2327,7 @@ Partial Public Class J070112F画
         End If
 
         J001443.Text = StrConv(J001443.Text, VbStrConv.Narrow)
-        If IsNumeric(J001443.Text) = False Then
+        If Decimal.TryParse(J001443.Text, Nothing) = False Then
             J001443.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2338,7 +2338,7 @@ Partial Public Class J070112F画
         End If
 
         J001543.Text = StrConv(J001543.Text, VbStrConv.Narrow)
-        If IsNumeric(J001543.Text) = False Then
+        If Decimal.TryParse(J001543.Text, Nothing) = False Then
             J001543.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2350,7 +2350,7 @@ Partial Public Class J070112F画
 
         ' Fields ending in 44, four fields, with no heading of their own.
         J001144.Text = StrConv(J001144.Text, VbStrConv.Narrow)
-        If IsNumeric(J001144.Text) = False Then
+        If Decimal.TryParse(J001144.Text, Nothing) = False Then
             J001144.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2361,7 +2361,7 @@ Partial Public Class J070112F画
         End If
 
         J001244.Text = StrConv(J001244.Text, VbStrConv.Narrow)
-        If IsNumeric(J001244.Text) = False Then
+        If Decimal.TryParse(J001244.Text, Nothing) = False Then
             J001244.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2372,7 +2372,7 @@ Partial Public Class J070112F画
         End If
 
         J001444.Text = StrConv(J001444.Text, VbStrConv.Narrow)
-        If IsNumeric(J001444.Text) = False Then
+        If Decimal.TryParse(J001444.Text, Nothing) = False Then
             J001444.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2383,7 +2383,7 @@ Partial Public Class J070112F画
         End If
 
         J001544.Text = StrConv(J001544.Text, VbStrConv.Narrow)
-        If IsNumeric(J001544.Text) = False Then
+        If Decimal.TryParse(J001544.Text, Nothing) = False Then
             J001544.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2396,7 +2396,7 @@ Partial Public Class J070112F画
         '売掛金
         J001145.Text = StrConv(J001145.Text, VbStrConv.Narrow)
         ' Fields ending in 45, four fields.
-        If IsNumeric(J001145.Text) = False Then
+        If Decimal.TryParse(J001145.Text, Nothing) = False Then
             J001145.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2407,7 +2407,7 @@ Partial Public Class J070112F画
         End If
 
         J001245.Text = StrConv(J001245.Text, VbStrConv.Narrow)
-        If IsNumeric(J001245.Text) = False Then
+        If Decimal.TryParse(J001245.Text, Nothing) = False Then
             J001245.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2418,7 +2418,7 @@ Partial Public Class J070112F画
         End If
 
         J001445.Text = StrConv(J001445.Text, VbStrConv.Narrow)
-        If IsNumeric(J001445.Text) = False Then
+        If Decimal.TryParse(J001445.Text, Nothing) = False Then
             J001445.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2429,7 +2429,7 @@ Partial Public Class J070112F画
         End If
 
         J001545.Text = StrConv(J001545.Text, VbStrConv.Narrow)
-        If IsNumeric(J001545.Text) = False Then
+        If Decimal.TryParse(J001545.Text, Nothing) = False Then
             J001545.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2443,7 +2443,7 @@ Partial Public Class J070112F画
         J001146.Text = StrConv(J001146.Text, VbStrConv.Narrow)
         ' Fields ending in 46, four fields. The heading repeats the one above the 37 fields, but
         ' these are distinct controls.
-        If IsNumeric(J001146.Text) = False Then
+        If Decimal.TryParse(J001146.Text, Nothing) = False Then
             J001146.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2454,7 +2454,7 @@ Partial Public Class J070112F画
         End If
 
         J001246.Text = StrConv(J001246.Text, VbStrConv.Narrow)
-        If IsNumeric(J001246.Text) = False Then
+        If Decimal.TryParse(J001246.Text, Nothing) = False Then
             J001246.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2465,7 +2465,7 @@ Partial Public Class J070112F画
         End If
 
         J001446.Text = StrConv(J001446.Text, VbStrConv.Narrow)
-        If IsNumeric(J001446.Text) = False Then
+        If Decimal.TryParse(J001446.Text, Nothing) = False Then
             J001446.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2476,7 +2476,7 @@ Partial Public Class J070112F画
         End If
 
         J001546.Text = StrConv(J001546.Text, VbStrConv.Narrow)
-        If IsNumeric(J001546.Text) = False Then
+        If Decimal.TryParse(J001546.Text, Nothing) = False Then
             J001546.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2489,7 +2489,7 @@ Partial Public Class J070112F画
         ' Fields ending in 47, four fields, with no heading of their own. This group and the next
         ' two follow the 46 fields directly.
         J001147.Text = StrConv(J001147.Text, VbStrConv.Narrow)
-        If IsNumeric(J001147.Text) = False Then
+        If Decimal.TryParse(J001147.Text, Nothing) = False Then
             J001147.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2500,7 +2500,7 @@ Partial Public Class J070112F画
         End If
 
         J001247.Text = StrConv(J001247.Text, VbStrConv.Narrow)
-        If IsNumeric(J001247.Text) = False Then
+        If Decimal.TryParse(J001247.Text, Nothing) = False Then
             J001247.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2511,7 +2511,7 @@ Partial Public Class J070112F画
         End If
 
         J001447.Text = StrConv(J001447.Text, VbStrConv.Narrow)
-        If IsNumeric(J001447.Text) = False Then
+        If Decimal.TryParse(J001447.Text, Nothing) = False Then
             J001447.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2522,7 +2522,7 @@ Partial Public Class J070112F画
         End If
 
         J001547.Text = StrConv(J001547.Text, VbStrConv.Narrow)
-        If IsNumeric(J001547.Text) = False Then
+        If Decimal.TryParse(J001547.Text, Nothing) = False Then
             J001547.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2534,7 +2534,7 @@ Partial Public Class J070112F画
 
         ' Fields ending in 48, four fields, with no heading of their own.
         J001148.Text = StrConv(J001148.Text, VbStrConv.Narrow)
-        If IsNumeric(J001148.Text) = False Then
+        If Decimal.TryParse(J001148.Text, Nothing) = False Then
             J001148.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2545,7 +2545,7 @@ Partial Public Class J070112F画
         End If
 
         J001248.Text = StrConv(J001248.Text, VbStrConv.Narrow)
-        If IsNumeric(J001248.Text) = False Then
+        If Decimal.TryParse(J001248.Text, Nothing) = False Then
             J001248.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2556,7 +2556,7 @@ Partial Public Class J070112F画
         End If
 
         J001448.Text = StrConv(J001448.Text, VbStrConv.Narrow)
-        If IsNumeric(J001448.Text) = False Then
+        If Decimal.TryParse(J001448.Text, Nothing) = False Then
             J001448.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2567,7 +2567,7 @@ Partial Public Class J070112F画
         End If
 
         J001548.Text = StrConv(J001548.Text, VbStrConv.Narrow)
-        If IsNumeric(J001548.Text) = False Then
+        If Decimal.TryParse(J001548.Text, Nothing) = False Then
             J001548.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2579,7 +2579,7 @@ Partial Public Class J070112F画
 
         ' Fields ending in 49, four fields, with no heading of their own.
         J001149.Text = StrConv(J001149.Text, VbStrConv.Narrow)
-        If IsNumeric(J001149.Text) = False Then
+        If Decimal.TryParse(J001149.Text, Nothing) = False Then
             J001149.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2590,7 +2590,7 @@ Partial Public Class J070112F画
         End If
 
         J001249.Text = StrConv(J001249.Text, VbStrConv.Narrow)
-        If IsNumeric(J001249.Text) = False Then
+        If Decimal.TryParse(J001249.Text, Nothing) = False Then
             J001249.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2601,7 +2601,7 @@ Partial Public Class J070112F画
         End If
 
         J001449.Text = StrConv(J001449.Text, VbStrConv.Narrow)
-        If IsNumeric(J001449.Text) = False Then
+        If Decimal.TryParse(J001449.Text, Nothing) = False Then
             J001449.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2612,7 +2612,7 @@ Partial Public Class J070112F画
         End If
 
         J001549.Text = StrConv(J001549.Text, VbStrConv.Narrow)
-        If IsNumeric(J001549.Text) = False Then
+        If Decimal.TryParse(J001549.Text, Nothing) = False Then
             J001549.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2625,7 +2625,7 @@ Partial Public Class J070112F画
         '借換完了
         J001150.Text = StrConv(J001150.Text, VbStrConv.Narrow)
         ' Fields ending in 50, four fields.
-        If IsNumeric(J001150.Text) = False Then
+        If Decimal.TryParse(J001150.Text, Nothing) = False Then
             J001150.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2636,7 +2636,7 @@ Partial Public Class J070112F画
         End If
 
         J001250.Text = StrConv(J001250.Text, VbStrConv.Narrow)
-        If IsNumeric(J001250.Text) = False Then
+        If Decimal.TryParse(J001250.Text, Nothing) = False Then
             J001250.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2647,7 +2647,7 @@ Partial Public Class J070112F画
         End If
 
         J001450.Text = StrConv(J001450.Text, VbStrConv.Narrow)
-        If IsNumeric(J001450.Text) = False Then
+        If Decimal.TryParse(J001450.Text, Nothing) = False Then
             J001450.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2658,7 +2658,7 @@ Partial Public Class J070112F画
         End If
 
         J001550.Text = StrConv(J001550.Text, VbStrConv.Narrow)
-        If IsNumeric(J001550.Text) = False Then
+        If Decimal.TryParse(J001550.Text, Nothing) = False Then
             J001550.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2670,7 +2670,7 @@ Partial Public Class J070112F画
 
         ' Fields ending in 51, four fields, with no heading of their own.
         J001151.Text = StrConv(J001151.Text, VbStrConv.Narrow)
-        If IsNumeric(J001151.Text) = False Then
+        If Decimal.TryParse(J001151.Text, Nothing) = False Then
             J001151.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2681,7 +2681,7 @@ Partial Public Class J070112F画
         End If
 
         J001251.Text = StrConv(J001251.Text, VbStrConv.Narrow)
-        If IsNumeric(J001251.Text) = False Then
+        If Decimal.TryParse(J001251.Text, Nothing) = False Then
             J001251.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2692,7 +2692,7 @@ Partial Public Class J070112F画
         End If
 
         J001451.Text = StrConv(J001451.Text, VbStrConv.Narrow)
-        If IsNumeric(J001451.Text) = False Then
+        If Decimal.TryParse(J001451.Text, Nothing) = False Then
             J001451.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2703,7 +2703,7 @@ Partial Public Class J070112F画
         End If
 
         J001551.Text = StrConv(J001551.Text, VbStrConv.Narrow)
-        If IsNumeric(J001551.Text) = False Then
+        If Decimal.TryParse(J001551.Text, Nothing) = False Then
             J001551.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2715,7 +2715,7 @@ Partial Public Class J070112F画
 
         ' Fields ending in 52, four fields, with no heading of their own.
         J001152.Text = StrConv(J001152.Text, VbStrConv.Narrow)
-        If IsNumeric(J001152.Text) = False Then
+        If Decimal.TryParse(J001152.Text, Nothing) = False Then
             J001152.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2726,7 +2726,7 @@ Partial Public Class J070112F画
         End If
 
         J001252.Text = StrConv(J001252.Text, VbStrConv.Narrow)
-        If IsNumeric(J001252.Text) = False Then
+        If Decimal.TryParse(J001252.Text, Nothing) = False Then
             J001252.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2737,7 +2737,7 @@ Partial Public Class J070112F画
         End If
 
         J001452.Text = StrConv(J001452.Text, VbStrConv.Narrow)
-        If IsNumeric(J001452.Text) = False Then
+        If Decimal.TryParse(J001452.Text, Nothing) = False Then
             J001452.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2748,7 +2748,7 @@ Partial Public Class J070112F画
         End If
 
         J001552.Text = StrConv(J001552.Text, VbStrConv.Narrow)
-        If IsNumeric(J001552.Text) = False Then
+        If Decimal.TryParse(J001552.Text, Nothing) = False Then
             J001552.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2762,7 +2762,7 @@ Partial Public Class J070112F画
         J001153.Text = StrConv(J001153.Text, VbStrConv.Narrow)
         ' Fields ending in 53, four fields. The groups from here to the end carry no further
         ' headings.
-        If IsNumeric(J001153.Text) = False Then
+        If Decimal.TryParse(J001153.Text, Nothing) = False Then
             J001153.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2773,7 +2773,7 @@ Partial Public Class J070112F画
         End If
 
         J001253.Text = StrConv(J001253.Text, VbStrConv.Narrow)
-        If IsNumeric(J001253.Text) = False Then
+        If Decimal.TryParse(J001253.Text, Nothing) = False Then
             J001253.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2784,7 +2784,7 @@ Partial Public Class J070112F画
         End If
 
         J001453.Text = StrConv(J001453.Text, VbStrConv.Narrow)
-        If IsNumeric(J001453.Text) = False Then
+        If Decimal.TryParse(J001453.Text, Nothing) = False Then
             J001453.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2795,7 +2795,7 @@ Partial Public Class J070112F画
         End If
 
         J001553.Text = StrConv(J001553.Text, VbStrConv.Narrow)
-        If IsNumeric(J001553.Text) = False Then
+        If Decimal.TryParse(J001553.Text, Nothing) = False Then
             J001553.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2807,7 +2807,7 @@ Partial Public Class J070112F画
 
         ' Fields ending in 54, four fields.
         J001154.Text = StrConv(J001154.Text, VbStrConv.Narrow)
-        If IsNumeric(J001154.Text) = False Then
+        If Decimal.TryParse(J001154.Text, Nothing) = False Then
             J001154.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2818,7 +2818,7 @@ Partial Public Class J070112F画
         End If
 
         J001254.Text = StrConv(J001254.Text, VbStrConv.Narrow)
-        If IsNumeric(J001254.Text) = False Then
+        If Decimal.TryParse(J001254.Text, Nothing) = False Then
             J001254.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2829,7 +2829,7 @@ Partial Public Class J070112F画
         End If
 
         J001454.Text = StrConv(J001454.Text, VbStrConv.Narrow)
-        If IsNumeric(J001454.Text) = False Then
+        If Decimal.TryParse(J001454.Text, Nothing) = False Then
             J001454.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2840,7 +2840,7 @@ Partial Public Class J070112F画
         End If
 
         J001554.Text = StrConv(J001554.Text, VbStrConv.Narrow)
-        If IsNumeric(J001554.Text) = False Then
+        If Decimal.TryParse(J001554.Text, Nothing) = False Then
             J001554.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2852,7 +2852,7 @@ Partial Public Class J070112F画
 
         ' Fields ending in 55, four fields.
         J001155.Text = StrConv(J001155.Text, VbStrConv.Narrow)
-        If IsNumeric(J001155.Text) = False Then
+        If Decimal.TryParse(J001155.Text, Nothing) = False Then
             J001155.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2863,7 +2863,7 @@ Partial Public Class J070112F画
         End If
 
         J001255.Text = StrConv(J001255.Text, VbStrConv.Narrow)
-        If IsNumeric(J001255.Text) = False Then
+        If Decimal.TryParse(J001255.Text, Nothing) = False Then
             J001255.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2874,7 +2874,7 @@ Partial Public Class J070112F画
         End If
 
         J001455.Text = StrConv(J001455.Text, VbStrConv.Narrow)
-        If IsNumeric(J001455.Text) = False Then
+        If Decimal.TryParse(J001455.Text, Nothing) = False Then
             J001455.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2885,7 +2885,7 @@ Partial Public Class J070112F画
         End If
 
         J001555.Text = StrConv(J001555.Text, VbStrConv.Narrow)
-        If IsNumeric(J001555.Text) = False Then
+        If Decimal.TryParse(J001555.Text, Nothing) = False Then
             J001555.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2897,7 +2897,7 @@ Partial Public Class J070112F画
 
         ' Fields ending in 56, four fields.
         J001156.Text = StrConv(J001156.Text, VbStrConv.Narrow)
-        If IsNumeric(J001156.Text) = False Then
+        If Decimal.TryParse(J001156.Text, Nothing) = False Then
             J001156.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2908,7 +2908,7 @@ Partial Public Class J070112F画
         End If
 
         J001256.Text = StrConv(J001256.Text, VbStrConv.Narrow)
-        If IsNumeric(J001256.Text) = False Then
+        If Decimal.TryParse(J001256.Text, Nothing) = False Then
             J001256.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2919,7 +2919,7 @@ Partial Public Class J070112F画
         End If
 
         J001456.Text = StrConv(J001456.Text, VbStrConv.Narrow)
-        If IsNumeric(J001456.Text) = False Then
+        If Decimal.TryParse(J001456.Text, Nothing) = False Then
             J001456.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2930,7 +2930,7 @@ Partial Public Class J070112F画
         End If
 
         J001556.Text = StrConv(J001556.Text, VbStrConv.Narrow)
-        If IsNumeric(J001556.Text) = False Then
+        If Decimal.TryParse(J001556.Text, Nothing) = False Then
             J001556.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2942,7 +2942,7 @@ Partial Public Class J070112F画
 
         ' Fields ending in 57, four fields.
         J001157.Text = StrConv(J001157.Text, VbStrConv.Narrow)
-        If IsNumeric(J001157.Text) = False Then
+        If Decimal.TryParse(J001157.Text, Nothing) = False Then
             J001157.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2953,7 +2953,7 @@ Partial Public Class J070112F画
         End If
 
         J001257.Text = StrConv(J001257.Text, VbStrConv.Narrow)
-        If IsNumeric(J001257.Text) = False Then
+        If Decimal.TryParse(J001257.Text, Nothing) = False Then
             J001257.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2964,7 +2964,7 @@ Partial Public Class J070112F画
         End If
 
         J001457.Text = StrConv(J001457.Text, VbStrConv.Narrow)
-        If IsNumeric(J001457.Text) = False Then
+        If Decimal.TryParse(J001457.Text, Nothing) = False Then
             J001457.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2975,7 +2975,7 @@ Partial Public Class J070112F画
         End If
 
         J001557.Text = StrConv(J001557.Text, VbStrConv.Narrow)
-        If IsNumeric(J001557.Text) = False Then
+        If Decimal.TryParse(J001557.Text, Nothing) = False Then
             J001557.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2987,7 +2987,7 @@ Partial Public Class J070112F画
 
         ' Fields ending in 58, four fields.
         J001158.Text = StrConv(J001158.Text, VbStrConv.Narrow)
-        If IsNumeric(J001158.Text) = False Then
+        If Decimal.TryParse(J001158.Text, Nothing) = False Then
             J001158.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -2998,7 +2998,7 @@ Partial Public Class J070112F画
         End If
 
         J001258.Text = StrConv(J001258.Text, VbStrConv.Narrow)
-        If IsNumeric(J001258.Text) = False Then
+        If Decimal.TryParse(J001258.Text, Nothing) = False Then
             J001258.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -3009,7 +3009,7 @@ Partial Public Class J070112F画
         End If
 
         J001458.Text = StrConv(J001458.Text, VbStrConv.Narrow)
-        If IsNumeric(J001458.Text) = False Then
+        If Decimal.TryParse(J001458.Text, Nothing) = False Then
             J001458.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -3020,7 +3020,7 @@ Partial Public Class J070112F画
         End If
 
         J001558.Text = StrConv(J001558.Text, VbStrConv.Narrow)
-        If IsNumeric(J001558.Text) = False Then
+        If Decimal.TryParse(J001558.Text, Nothing) = False Then
             J001558.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -3032,7 +3032,7 @@ Partial Public Class J070112F画
 
         ' Fields ending in 59, four fields.
         J001159.Text = StrConv(J001159.Text, VbStrConv.Narrow)
-        If IsNumeric(J001159.Text) = False Then
+        If Decimal.TryParse(J001159.Text, Nothing) = False Then
             J001159.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -3043,7 +3043,7 @@ Partial Public Class J070112F画
         End If
 
         J001259.Text = StrConv(J001259.Text, VbStrConv.Narrow)
-        If IsNumeric(J001259.Text) = False Then
+        If Decimal.TryParse(J001259.Text, Nothing) = False Then
             J001259.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -3054,7 +3054,7 @@ Partial Public Class J070112F画
         End If
 
         J001459.Text = StrConv(J001459.Text, VbStrConv.Narrow)
-        If IsNumeric(J001459.Text) = False Then
+        If Decimal.TryParse(J001459.Text, Nothing) = False Then
             J001459.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -3065,7 +3065,7 @@ Partial Public Class J070112F画
         End If
 
         J001559.Text = StrConv(J001559.Text, VbStrConv.Narrow)
-        If IsNumeric(J001559.Text) = False Then
+        If Decimal.TryParse(J001559.Text, Nothing) = False Then
             J001559.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -3078,7 +3078,7 @@ Partial Public Class J070112F画
         ' Fields ending in 60, four fields. J001560 is the last field checked, so it receives
         ' focus only when it is the sole failure on the page.
         J001160.Text = StrConv(J001160.Text, VbStrConv.Narrow)
-        If IsNumeric(J001160.Text) = False Then
+        If Decimal.TryParse(J001160.Text, Nothing) = False Then
             J001160.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -3089,7 +3089,7 @@ Partial Public Class J070112F画
         End If
 
         J001260.Text = StrConv(J001260.Text, VbStrConv.Narrow)
-        If IsNumeric(J001260.Text) = False Then
+        If Decimal.TryParse(J001260.Text, Nothing) = False Then
             J001260.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -3100,7 +3100,7 @@ Partial Public Class J070112F画
         End If
 
         J001460.Text = StrConv(J001460.Text, VbStrConv.Narrow)
-        If IsNumeric(J001460.Text) = False Then
+        If Decimal.TryParse(J001460.Text, Nothing) = False Then
             J001460.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True
@@ -3111,7 +3111,7 @@ Partial Public Class J070112F画
         End If
 
         J001560.Text = StrConv(J001560.Text, VbStrConv.Narrow)
-        If IsNumeric(J001560.Text) = False Then
+        If Decimal.TryParse(J001560.Text, Nothing) = False Then
             J001560.Text = 0
             If Chk_Flg = False Then
                 Chk_Flg = True

@@ -9,9 +9,9 @@ Partial Public Class J060114画
         '入力項目チェック
         '01
         J1191.Text = StrConv(J1191.Text, VbStrConv.Narrow)
-        ' Empty or non-numeric text fails IsNumeric and is replaced by 0. Only the first failing
+        ' Empty or non-numeric text fails Decimal.TryParse and is replaced by 0. Only the first failing
         ' field is kept for focus, because ChkSw is already set for the later ones.
-        If Not IsNumeric(J1191.Text) Then
+        If Not Decimal.TryParse(J1191.Text, Nothing) Then
             J1191.Text = 0
             If ChkSw = False Then
                 ChkSw = True
@@ -23,7 +23,7 @@ Partial Public Class J060114画
             J1191.Text = String.Format("{0:###,###,###,##0}", CDec(J1191.Text))
         End If
         J2191.Text = StrConv(J2191.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J2191.Text) Then
+        If Not Decimal.TryParse(J2191.Text, Nothing) Then
             J2191.Text = 0
             If ChkSw = False Then
                 ChkSw = True
@@ -33,7 +33,7 @@ Partial Public Class J060114画
             J2191.Text = String.Format("{0:###,###,###,##0}", CDec(J2191.Text))
         End If
         J3191.Text = StrConv(J3191.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J3191.Text) Then
+        If Not Decimal.TryParse(J3191.Text, Nothing) Then
             J3191.Text = 0
             If ChkSw = False Then
                 ChkSw = True
@@ -43,7 +43,7 @@ Partial Public Class J060114画
             J3191.Text = String.Format("{0:###,###,###,##0}", CDec(J3191.Text))
         End If
         J4191.Text = StrConv(J4191.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4191.Text) Then
+        If Not Decimal.TryParse(J4191.Text, Nothing) Then
             J4191.Text = 0
             If ChkSw = False Then
                 ChkSw = True
