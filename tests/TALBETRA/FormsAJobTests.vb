@@ -150,4 +150,29 @@ Public Class FormsAJobTests
         Assert.Equal(1, CInt(TestDb.Value("SELECT COUNT(*) FROM JISY012 WHERE TCD = 32")))
     End Sub
 
+    ''' <summary>
+    ''' 金額に Decimal に入らない数（1e40）を入れて登録すると、エラー画面でなく入力チェックの知らせが出て、その欄は 0 になり
+    ''' 行には書かない（様式６－３（１）、都道府県 52）
+    ''' </summary>
+    <Fact>
+    Public Sub 金額に桁あふれの数を入れると入力チェックで0にする()
+        For Each t As String In {"JISY07031", "状況F", "実績有無表", "保険者マスタ"}
+            TestDb.Exec("DELETE FROM " & t & " WHERE TCD = 52")
+        Next
+        TestDb.Exec("DELETE FROM log情報 WHERE id = 'userA52'")
+        TestDb.Exec("INSERT INTO 保険者マスタ (TCD, HCD, HNM) VALUES (52, 301, ?)", "テスト組合52")
+        Dim w As New WebForm
+        w.Get("/KLKYO/login.aspx")
+        w.Post("LOGIN", Values("USERID", "userA52", "TCD", "52", "HCD", "301", "NENGETSU", "2024/03/01", "NENDO", "2023/01/01", "GOPT3", "0"))
+        w.Get("/TALBETRA/JMENU1.aspx")
+        w.Post(Nothing, Values("処理_G", "処理2", "__EVENTTARGET", "処理2"))
+        w.Post("様060310")
+        Assert.Equal("/TALBETRA/J06031画.aspx", Uri.UnescapeDataString(w.Url.AbsolutePath))
+        w.Post("登録ボタン", Values("J0011", "1e40"))
+        Assert.Equal("/TALBETRA/J06031画.aspx", Uri.UnescapeDataString(w.Url.AbsolutePath))
+        Assert.Contains("入力内容を確認して下さい", w.Html)
+        Assert.Equal("0", w.Value("J0011"))
+        Assert.DoesNotContain("入力したデータを登録しました", w.Html)
+    End Sub
+
 End Class
