@@ -21,11 +21,11 @@ Partial Public Class GE0画5
         Dim FocusItem As Control = Nothing '最初にエラーだったコントロールを格納
 
         ' StrConv Narrow turns full-width digits, commas and signs into half-width ones so
-        ' IsNumeric accepts them. Example: full-width 1234567 becomes "1234567", then "1,234,567".
+        ' the check accepts them. Example: full-width 1234567 becomes "1234567", then "1,234,567".
         E04.Text = StrConv(E04.Text, VbStrConv.Narrow)
-        ' IsNumeric accepts text that already has thousands separators, so a field formatted on an
+        ' The check accepts text that already has thousands separators, so a field formatted on an
         ' earlier postback passes again unchanged.
-        If IsNumeric(E04.Text) = False Then
+        If Decimal.TryParse(E04.Text, Nothing) = False Then
             ' A failed field is forced to "0" so the Decimal.Parse calls in the totals below never
             ' see its bad text. The user's entry is lost and the field shows 0.
             E04.Text = 0
@@ -46,7 +46,7 @@ Partial Public Class GE0画5
         ' first-error mark or reformat. Keep a new field's block in the order its focus priority
         ' should take.
         E08.Text = StrConv(E08.Text, VbStrConv.Narrow)
-        If IsNumeric(E08.Text) = False Then
+        If Decimal.TryParse(E08.Text, Nothing) = False Then
             E08.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -57,7 +57,7 @@ Partial Public Class GE0画5
         End If
 
         E12.Text = StrConv(E12.Text, VbStrConv.Narrow)
-        If IsNumeric(E12.Text) = False Then
+        If Decimal.TryParse(E12.Text, Nothing) = False Then
             E12.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -68,7 +68,7 @@ Partial Public Class GE0画5
         End If
 
         E16.Text = StrConv(E16.Text, VbStrConv.Narrow)
-        If IsNumeric(E16.Text) = False Then
+        If Decimal.TryParse(E16.Text, Nothing) = False Then
             E16.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -79,7 +79,7 @@ Partial Public Class GE0画5
         End If
 
         E162.Text = StrConv(E162.Text, VbStrConv.Narrow)
-        If IsNumeric(E162.Text) = False Then
+        If Decimal.TryParse(E162.Text, Nothing) = False Then
             E162.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -90,7 +90,7 @@ Partial Public Class GE0画5
         End If
 
         E156.Text = StrConv(E156.Text, VbStrConv.Narrow)
-        If IsNumeric(E156.Text) = False Then
+        If Decimal.TryParse(E156.Text, Nothing) = False Then
             E156.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -101,7 +101,7 @@ Partial Public Class GE0画5
         End If
 
         E40.Text = StrConv(E40.Text, VbStrConv.Narrow)
-        If IsNumeric(E40.Text) = False Then
+        If Decimal.TryParse(E40.Text, Nothing) = False Then
             E40.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -112,7 +112,7 @@ Partial Public Class GE0画5
         End If
 
         E27.Text = StrConv(E27.Text, VbStrConv.Narrow)
-        If IsNumeric(E27.Text) = False Then
+        If Decimal.TryParse(E27.Text, Nothing) = False Then
             E27.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -123,7 +123,7 @@ Partial Public Class GE0画5
         End If
 
         E41.Text = StrConv(E41.Text, VbStrConv.Narrow)
-        If IsNumeric(E41.Text) = False Then
+        If Decimal.TryParse(E41.Text, Nothing) = False Then
             E41.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -134,7 +134,7 @@ Partial Public Class GE0画5
         End If
 
         E28.Text = StrConv(E28.Text, VbStrConv.Narrow)
-        If IsNumeric(E28.Text) = False Then
+        If Decimal.TryParse(E28.Text, Nothing) = False Then
             E28.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -145,7 +145,7 @@ Partial Public Class GE0画5
         End If
 
         E29.Text = StrConv(E29.Text, VbStrConv.Narrow)
-        If IsNumeric(E29.Text) = False Then
+        If Decimal.TryParse(E29.Text, Nothing) = False Then
             E29.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -156,7 +156,7 @@ Partial Public Class GE0画5
         End If
 
         E43.Text = StrConv(E43.Text, VbStrConv.Narrow)
-        If IsNumeric(E43.Text) = False Then
+        If Decimal.TryParse(E43.Text, Nothing) = False Then
             E43.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -167,7 +167,7 @@ Partial Public Class GE0画5
         End If
 
         E177.Text = StrConv(E177.Text, VbStrConv.Narrow)
-        If IsNumeric(E177.Text) = False Then
+        If Decimal.TryParse(E177.Text, Nothing) = False Then
             E177.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -178,7 +178,7 @@ Partial Public Class GE0画5
         End If
 
         E136.Text = StrConv(E136.Text, VbStrConv.Narrow)
-        If IsNumeric(E136.Text) = False Then
+        If Decimal.TryParse(E136.Text, Nothing) = False Then
             E136.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -189,7 +189,7 @@ Partial Public Class GE0画5
         End If
 
         E45.Text = StrConv(E45.Text, VbStrConv.Narrow)
-        If IsNumeric(E45.Text) = False Then
+        If Decimal.TryParse(E45.Text, Nothing) = False Then
             E45.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -200,7 +200,7 @@ Partial Public Class GE0画5
         End If
 
         E46.Text = StrConv(E46.Text, VbStrConv.Narrow)
-        If IsNumeric(E46.Text) = False Then
+        If Decimal.TryParse(E46.Text, Nothing) = False Then
             E46.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -211,7 +211,7 @@ Partial Public Class GE0画5
         End If
 
         E48.Text = StrConv(E48.Text, VbStrConv.Narrow)
-        If IsNumeric(E48.Text) = False Then
+        If Decimal.TryParse(E48.Text, Nothing) = False Then
             E48.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -222,7 +222,7 @@ Partial Public Class GE0画5
         End If
 
         E49.Text = StrConv(E49.Text, VbStrConv.Narrow)
-        If IsNumeric(E49.Text) = False Then
+        If Decimal.TryParse(E49.Text, Nothing) = False Then
             E49.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -233,7 +233,7 @@ Partial Public Class GE0画5
         End If
 
         E50.Text = StrConv(E50.Text, VbStrConv.Narrow)
-        If IsNumeric(E50.Text) = False Then
+        If Decimal.TryParse(E50.Text, Nothing) = False Then
             E50.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -244,7 +244,7 @@ Partial Public Class GE0画5
         End If
 
         E51.Text = StrConv(E51.Text, VbStrConv.Narrow)
-        If IsNumeric(E51.Text) = False Then
+        If Decimal.TryParse(E51.Text, Nothing) = False Then
             E51.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -255,7 +255,7 @@ Partial Public Class GE0画5
         End If
 
         E137.Text = StrConv(E137.Text, VbStrConv.Narrow)
-        If IsNumeric(E137.Text) = False Then
+        If Decimal.TryParse(E137.Text, Nothing) = False Then
             E137.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -266,7 +266,7 @@ Partial Public Class GE0画5
         End If
 
         E54.Text = StrConv(E54.Text, VbStrConv.Narrow)
-        If IsNumeric(E54.Text) = False Then
+        If Decimal.TryParse(E54.Text, Nothing) = False Then
             E54.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -277,7 +277,7 @@ Partial Public Class GE0画5
         End If
 
         E55.Text = StrConv(E55.Text, VbStrConv.Narrow)
-        If IsNumeric(E55.Text) = False Then
+        If Decimal.TryParse(E55.Text, Nothing) = False Then
             E55.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -288,7 +288,7 @@ Partial Public Class GE0画5
         End If
 
         E56.Text = StrConv(E56.Text, VbStrConv.Narrow)
-        If IsNumeric(E56.Text) = False Then
+        If Decimal.TryParse(E56.Text, Nothing) = False Then
             E56.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -299,7 +299,7 @@ Partial Public Class GE0画5
         End If
 
         E57.Text = StrConv(E57.Text, VbStrConv.Narrow)
-        If IsNumeric(E57.Text) = False Then
+        If Decimal.TryParse(E57.Text, Nothing) = False Then
             E57.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -310,7 +310,7 @@ Partial Public Class GE0画5
         End If
 
         E138.Text = StrConv(E138.Text, VbStrConv.Narrow)
-        If IsNumeric(E138.Text) = False Then
+        If Decimal.TryParse(E138.Text, Nothing) = False Then
             E138.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -321,7 +321,7 @@ Partial Public Class GE0画5
         End If
 
         E66.Text = StrConv(E66.Text, VbStrConv.Narrow)
-        If IsNumeric(E66.Text) = False Then
+        If Decimal.TryParse(E66.Text, Nothing) = False Then
             E66.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -332,7 +332,7 @@ Partial Public Class GE0画5
         End If
 
         E67.Text = StrConv(E67.Text, VbStrConv.Narrow)
-        If IsNumeric(E67.Text) = False Then
+        If Decimal.TryParse(E67.Text, Nothing) = False Then
             E67.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -343,7 +343,7 @@ Partial Public Class GE0画5
         End If
 
         E68.Text = StrConv(E68.Text, VbStrConv.Narrow)
-        If IsNumeric(E68.Text) = False Then
+        If Decimal.TryParse(E68.Text, Nothing) = False Then
             E68.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -354,7 +354,7 @@ Partial Public Class GE0画5
         End If
 
         E69.Text = StrConv(E69.Text, VbStrConv.Narrow)
-        If IsNumeric(E69.Text) = False Then
+        If Decimal.TryParse(E69.Text, Nothing) = False Then
             E69.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -365,7 +365,7 @@ Partial Public Class GE0画5
         End If
 
         E71.Text = StrConv(E71.Text, VbStrConv.Narrow)
-        If IsNumeric(E71.Text) = False Then
+        If Decimal.TryParse(E71.Text, Nothing) = False Then
             E71.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -376,7 +376,7 @@ Partial Public Class GE0画5
         End If
 
         E72.Text = StrConv(E72.Text, VbStrConv.Narrow)
-        If IsNumeric(E72.Text) = False Then
+        If Decimal.TryParse(E72.Text, Nothing) = False Then
             E72.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -387,7 +387,7 @@ Partial Public Class GE0画5
         End If
 
         E73.Text = StrConv(E73.Text, VbStrConv.Narrow)
-        If IsNumeric(E73.Text) = False Then
+        If Decimal.TryParse(E73.Text, Nothing) = False Then
             E73.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -398,7 +398,7 @@ Partial Public Class GE0画5
         End If
 
         E74.Text = StrConv(E74.Text, VbStrConv.Narrow)
-        If IsNumeric(E74.Text) = False Then
+        If Decimal.TryParse(E74.Text, Nothing) = False Then
             E74.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -409,7 +409,7 @@ Partial Public Class GE0画5
         End If
 
         E76.Text = StrConv(E76.Text, VbStrConv.Narrow)
-        If IsNumeric(E76.Text) = False Then
+        If Decimal.TryParse(E76.Text, Nothing) = False Then
             E76.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -420,7 +420,7 @@ Partial Public Class GE0画5
         End If
 
         E77.Text = StrConv(E77.Text, VbStrConv.Narrow)
-        If IsNumeric(E77.Text) = False Then
+        If Decimal.TryParse(E77.Text, Nothing) = False Then
             E77.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -431,7 +431,7 @@ Partial Public Class GE0画5
         End If
 
         E78.Text = StrConv(E78.Text, VbStrConv.Narrow)
-        If IsNumeric(E78.Text) = False Then
+        If Decimal.TryParse(E78.Text, Nothing) = False Then
             E78.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -442,7 +442,7 @@ Partial Public Class GE0画5
         End If
 
         E79.Text = StrConv(E79.Text, VbStrConv.Narrow)
-        If IsNumeric(E79.Text) = False Then
+        If Decimal.TryParse(E79.Text, Nothing) = False Then
             E79.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -453,7 +453,7 @@ Partial Public Class GE0画5
         End If
 
         E81.Text = StrConv(E81.Text, VbStrConv.Narrow)
-        If IsNumeric(E81.Text) = False Then
+        If Decimal.TryParse(E81.Text, Nothing) = False Then
             E81.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -464,7 +464,7 @@ Partial Public Class GE0画5
         End If
 
         E82.Text = StrConv(E82.Text, VbStrConv.Narrow)
-        If IsNumeric(E82.Text) = False Then
+        If Decimal.TryParse(E82.Text, Nothing) = False Then
             E82.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -475,7 +475,7 @@ Partial Public Class GE0画5
         End If
 
         E83.Text = StrConv(E83.Text, VbStrConv.Narrow)
-        If IsNumeric(E83.Text) = False Then
+        If Decimal.TryParse(E83.Text, Nothing) = False Then
             E83.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -486,7 +486,7 @@ Partial Public Class GE0画5
         End If
 
         E84.Text = StrConv(E84.Text, VbStrConv.Narrow)
-        If IsNumeric(E84.Text) = False Then
+        If Decimal.TryParse(E84.Text, Nothing) = False Then
             E84.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -497,7 +497,7 @@ Partial Public Class GE0画5
         End If
 
         E86.Text = StrConv(E86.Text, VbStrConv.Narrow)
-        If IsNumeric(E86.Text) = False Then
+        If Decimal.TryParse(E86.Text, Nothing) = False Then
             E86.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -508,7 +508,7 @@ Partial Public Class GE0画5
         End If
 
         E87.Text = StrConv(E87.Text, VbStrConv.Narrow)
-        If IsNumeric(E87.Text) = False Then
+        If Decimal.TryParse(E87.Text, Nothing) = False Then
             E87.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -519,7 +519,7 @@ Partial Public Class GE0画5
         End If
 
         E88.Text = StrConv(E88.Text, VbStrConv.Narrow)
-        If IsNumeric(E88.Text) = False Then
+        If Decimal.TryParse(E88.Text, Nothing) = False Then
             E88.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -530,7 +530,7 @@ Partial Public Class GE0画5
         End If
 
         E89.Text = StrConv(E89.Text, VbStrConv.Narrow)
-        If IsNumeric(E89.Text) = False Then
+        If Decimal.TryParse(E89.Text, Nothing) = False Then
             E89.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -541,7 +541,7 @@ Partial Public Class GE0画5
         End If
 
         E178.Text = StrConv(E178.Text, VbStrConv.Narrow)
-        If IsNumeric(E178.Text) = False Then
+        If Decimal.TryParse(E178.Text, Nothing) = False Then
             E178.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -552,7 +552,7 @@ Partial Public Class GE0画5
         End If
 
         E179.Text = StrConv(E179.Text, VbStrConv.Narrow)
-        If IsNumeric(E179.Text) = False Then
+        If Decimal.TryParse(E179.Text, Nothing) = False Then
             E179.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -563,7 +563,7 @@ Partial Public Class GE0画5
         End If
 
         E180.Text = StrConv(E180.Text, VbStrConv.Narrow)
-        If IsNumeric(E180.Text) = False Then
+        If Decimal.TryParse(E180.Text, Nothing) = False Then
             E180.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -574,7 +574,7 @@ Partial Public Class GE0画5
         End If
 
         E181.Text = StrConv(E181.Text, VbStrConv.Narrow)
-        If IsNumeric(E181.Text) = False Then
+        If Decimal.TryParse(E181.Text, Nothing) = False Then
             E181.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -585,7 +585,7 @@ Partial Public Class GE0画5
         End If
 
         E140.Text = StrConv(E140.Text, VbStrConv.Narrow)
-        If IsNumeric(E140.Text) = False Then
+        If Decimal.TryParse(E140.Text, Nothing) = False Then
             E140.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -596,7 +596,7 @@ Partial Public Class GE0画5
         End If
 
         E141.Text = StrConv(E141.Text, VbStrConv.Narrow)
-        If IsNumeric(E141.Text) = False Then
+        If Decimal.TryParse(E141.Text, Nothing) = False Then
             E141.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -607,7 +607,7 @@ Partial Public Class GE0画5
         End If
 
         E142.Text = StrConv(E142.Text, VbStrConv.Narrow)
-        If IsNumeric(E142.Text) = False Then
+        If Decimal.TryParse(E142.Text, Nothing) = False Then
             E142.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -618,7 +618,7 @@ Partial Public Class GE0画5
         End If
 
         E143.Text = StrConv(E143.Text, VbStrConv.Narrow)
-        If IsNumeric(E143.Text) = False Then
+        If Decimal.TryParse(E143.Text, Nothing) = False Then
             E143.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -631,7 +631,7 @@ Partial Public Class GE0画5
         ' The YB fields are validated and formatted like the others, but none of the totals or
         ' ratios below read them.
         YB9_1.Text = StrConv(YB9_1.Text, VbStrConv.Narrow)
-        If IsNumeric(YB9_1.Text) = False Then
+        If Decimal.TryParse(YB9_1.Text, Nothing) = False Then
             YB9_1.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -642,7 +642,7 @@ Partial Public Class GE0画5
         End If
 
         YB9_2.Text = StrConv(YB9_2.Text, VbStrConv.Narrow)
-        If IsNumeric(YB9_2.Text) = False Then
+        If Decimal.TryParse(YB9_2.Text, Nothing) = False Then
             YB9_2.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -653,7 +653,7 @@ Partial Public Class GE0画5
         End If
 
         YB10_1.Text = StrConv(YB10_1.Text, VbStrConv.Narrow)
-        If IsNumeric(YB10_1.Text) = False Then
+        If Decimal.TryParse(YB10_1.Text, Nothing) = False Then
             YB10_1.Text = 0
             If No_Err = False Then
                 No_Err = True
@@ -664,7 +664,7 @@ Partial Public Class GE0画5
         End If
 
         YB10_2.Text = StrConv(YB10_2.Text, VbStrConv.Narrow)
-        If IsNumeric(YB10_2.Text) = False Then
+        If Decimal.TryParse(YB10_2.Text, Nothing) = False Then
             YB10_2.Text = 0
             If No_Err = False Then
                 No_Err = True
