@@ -137,12 +137,13 @@ Public MustInherit Class HT022画
                                  "　～　" + cm.GetWareki(CDate(rd("ETUKI")).ToString("yyyyMMdd")) + CDate(rd("ETUKI")).ToString("年MM月分") + "）"
                 End If
             Next
-            db.Disconnect()
             gupdchk(0) = ""
             Session("UpdChk") = gupdchk
             Data_Set = True
         Catch ex As Exception
             Call JMsgBox("Data_Set", ex.Message)
+        Finally
+            db.Disconnect()
         End Try
     End Function
 
