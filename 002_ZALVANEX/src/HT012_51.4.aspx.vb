@@ -386,14 +386,13 @@ Partial Public Class HT012画51
                 Gamen_Set(HT012dr)
             End If
 
-            HT012db.Disconnect()
-            HT012dr.Dispose()
-
             Data_Set = True
 
         Catch ex As Exception
-            ' An exception raised before this point skips the Disconnect and Dispose calls above.
             JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not HT012dr Is Nothing Then HT012dr.Dispose()
+            HT012db.Disconnect()
         End Try
         Return Data_Set
     End Function

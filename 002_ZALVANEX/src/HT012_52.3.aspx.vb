@@ -256,14 +256,14 @@ Partial Public Class HT012画52
                 Call Gamen_Set(Odbcrd)    '画面セット
             End If
 
-            db_Handle.Disconnect()
-            Odbcrd.Dispose()
-
             ' An exception skips this line, so the function returns False.
             Data_Set = True   '処理終了
         Catch ex As Exception
             Call JMsgBox("Data_Set", ex.Message)
             Exit Function
+        Finally
+            If Not Odbcrd Is Nothing Then Odbcrd.Dispose()
+            db_Handle.Disconnect()
         End Try
 
     End Function

@@ -295,13 +295,14 @@ Partial Public Class HT012画53
                 odr.Read()
                 Gamen_Set(odr)
             End If
-            odb.Disconnect()
-            odr.Dispose()
 
             Data_Set = True
             Exit Function
         Catch ex As Exception
             JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not odr Is Nothing Then odr.Dispose()
+            odb.Disconnect()
         End Try
 
     End Function

@@ -234,18 +234,18 @@ Partial Public Class HT01画8
                 ' to select this insurer's record.
                 Gamen_Set(MyRd)
             End If
-            '-----------------------------------
-            'ＤＢ切断
-            '-----------------------------------
-            MyDa.Disconnect()
-            MyRd.Dispose()
-
 
             Data_Set = True
 
         Catch ex As Exception
             Call JMsgBox("Data_Set", ex.Message)
             Exit Function
+        Finally
+            If Not MyRd Is Nothing Then MyRd.Dispose()
+            '-----------------------------------
+            'ＤＢ切断
+            '-----------------------------------
+            MyDa.Disconnect()
         End Try
     End Function
     '================================

@@ -265,11 +265,12 @@ Public Class H_CHK完
         Try
             cn.Connect("kokuho", "kokuho", "kokuho", -1)
             Rd = cn.ExecuteSql2(strSQL, -1)
-            cn.Disconnect()
-            Rd.Dispose()
             rtn = True
         Catch ex As Exception
             JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not Rd Is Nothing Then Rd.Dispose()
+            cn.Disconnect()
         End Try
 
         Return rtn

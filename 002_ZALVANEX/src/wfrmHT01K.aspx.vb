@@ -256,14 +256,14 @@ Public Class HT01画9
 
             End If
 
-            objDb.Disconnect()
-            myReader.Dispose()
-
             Data_Set = True
 
         Catch ex As Exception
             JMsgBox("Data_Set", ex.Message)
 
+        Finally
+            If Not myReader Is Nothing Then myReader.Dispose()
+            objDb.Disconnect()
         End Try
 
     End Function
