@@ -349,13 +349,13 @@ Partial Public Class J07011画
                 Gamen_Set(dr)
             End If
 
-            db.Disconnect()
-            dr.Dispose()
-
             blnResult = True
 
         Catch ex As Exception
             JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not dr Is Nothing Then dr.Dispose()
+            db.Disconnect()
         End Try
 
         Return blnResult

@@ -44,15 +44,14 @@ Partial Public Class HJERR様
 
             End If
 
-            ' ＤＢ切断
-            Con.Disconnect()
-
-            ' データリーダーの破棄
-            Rs.Dispose()
-
         Catch ex As Exception
             ' エラー処理
             Call JMsgBox("Data_Set", ex.Message)
+        Finally
+            ' データリーダーの破棄
+            If Not Rs Is Nothing Then Rs.Dispose()
+            ' ＤＢ切断
+            Con.Disconnect()
         End Try
         Return brt
     End Function

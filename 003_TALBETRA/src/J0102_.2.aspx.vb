@@ -204,9 +204,6 @@ Public Class J0102画
 
             End If
 
-            db1.Disconnect()
-            Rs.Dispose()
-
             bln = True
 
         Catch ex As Exception
@@ -215,6 +212,9 @@ Public Class J0102画
             ' renders with whatever values the boxes held.
             JMsgBox("Data_Set", ex.Message)
 
+        Finally
+            If Not Rs Is Nothing Then Rs.Dispose()
+            db1.Disconnect()
         End Try
 
         Return bln

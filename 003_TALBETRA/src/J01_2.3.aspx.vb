@@ -243,13 +243,12 @@ Partial Public Class J01画2
                 Gamen_Set(rsDb)
             End If
 
-            db.Disconnect()
-
-            rsDb.Dispose()
-
             Data_Set = True
         Catch ex As Exception
             JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not rsDb Is Nothing Then rsDb.Dispose()
+            db.Disconnect()
         End Try
     End Function
 

@@ -186,14 +186,15 @@ Public Class J01公画
                 Call Gamen_Set(hReader)
 
             End If
-            db.Disconnect()
-            hReader.Dispose()
 
             Data_Set = True
 
         Catch ex As Exception
             JMsgBox("Data_Set", ex.Message)
 
+        Finally
+            If Not hReader Is Nothing Then hReader.Dispose()
+            db.Disconnect()
         End Try
 
         Return Data_Set

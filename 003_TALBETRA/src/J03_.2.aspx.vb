@@ -216,12 +216,6 @@ Partial Public Class J03画
 
             End If
 
-            '// CLOSE
-            cdb.Disconnect()
-
-
-            Dr.Dispose()
-
             Data_Set = True
 
         Catch ex As Exception
@@ -230,6 +224,10 @@ Partial Public Class J03画
 
             Exit Function
 
+        Finally
+            If Not Dr Is Nothing Then Dr.Dispose()
+            '// CLOSE
+            cdb.Disconnect()
         End Try
 
     End Function

@@ -430,15 +430,14 @@ Partial Public Class J04画
                 Call Gamen_Set(OdbcReader)              '画面表示処理
             End If
 
-            jj.Disconnect()
-
-            OdbcReader.Dispose()
-
             rtn = True                                  'データセット成功
 
         Catch ex As Exception
             JMsgBox("Data_Set", ex.Message)
 
+        Finally
+            If Not OdbcReader Is Nothing Then OdbcReader.Dispose()
+            jj.Disconnect()
         End Try
 
         Return rtn                                      'データセット成功

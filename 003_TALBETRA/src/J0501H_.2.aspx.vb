@@ -216,12 +216,13 @@ Partial Public Class J0501H画
                 dr.Read()
                 Call Gamen_Set(dr)
             End If
-            db_odbc.Disconnect()
-            dr.Dispose()
             Data_Set = True
 
         Catch ex As Exception
             Call JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not dr Is Nothing Then dr.Dispose()
+            db_odbc.Disconnect()
         End Try
 
     End Function

@@ -260,13 +260,13 @@ Partial Public Class J0501画
                 Call Gamen_Set(dr)
             End If
 
-            db.Disconnect()
-            dr.Dispose()
-
             Data_Set_Bool = True
         Catch ex As Exception
             ' Errors are shown to the user and reported as False instead of being thrown.
             Call JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not dr Is Nothing Then dr.Dispose()
+            db.Disconnect()
         End Try
 
         Return Data_Set_Bool

@@ -184,11 +184,12 @@ Public Class J0502H画
                 dr.Read()                                                       ' データリーダーから制御を移す
                 Call Gamen_Set(dr)                                              ' 画面項目へ表示
             End If
-            db.Disconnect()                                                     ' データベースの切断
-            dr.Dispose()                                                        ' データベースの廃棄
             Data_Set = True
         Catch ex As Exception
             Call JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not dr Is Nothing Then dr.Dispose()
+            db.Disconnect()                                                     ' データベースの切断
         End Try
     End Function
 

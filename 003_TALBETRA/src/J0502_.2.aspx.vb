@@ -187,13 +187,14 @@ Public Class J0502画
             Else
                 'データ無
             End If
-            '
-            db.Disconnect()
-            dr.Dispose()
             rtn = True
             '
         Catch ex As Exception
             JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not dr Is Nothing Then dr.Dispose()
+            '
+            db.Disconnect()
         End Try
         '
         Return rtn

@@ -230,15 +230,15 @@ Partial Public Class J05H画
                 Gamen_Set(rsDATA)                                 '画面セット
             End If
 
-            ' The connection and reader are released only on this success path.
-            db.Disconnect()                                 'データベース接続解除
-            rsDATA.Dispose()
             flag = True
 
         Catch ex As Exception
             '(エラー処理)
             Call JMsgBox("Data_Set", ex.Message)
 
+        Finally
+            If Not rsDATA Is Nothing Then rsDATA.Dispose()
+            db.Disconnect()                                 'データベース接続解除
         End Try
 
         '(戻り値)

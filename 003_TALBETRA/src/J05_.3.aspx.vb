@@ -263,13 +263,12 @@ Partial Public Class J05画
                 Call Gamen_Set(adp)
             End If
 
-            db.Disconnect()
-            adp.Dispose()
-
-
             Return True
         Catch ex As Exception
             JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not adp Is Nothing Then adp.Dispose()
+            db.Disconnect()
         End Try
     End Function
 

@@ -43,14 +43,14 @@ Partial Public Class J06001画
                 Call Gamen_Set(odr)
             End If
 
-            cn.Disconnect()
-            odr.Dispose()
-
             ' Reached with or without a row found, so True does not mean data was loaded.
             Data_Set = True
 
         Catch ex As Exception
             Call JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not odr Is Nothing Then odr.Dispose()
+            cn.Disconnect()
         End Try
 
     End Function

@@ -27,13 +27,14 @@ Partial Public Class J06001Z画
                 dr.Read()
                 Gamen_Set(dr)
             End If
-            '------ｺﾈｸｼｮﾝCLOSE-------
-            db.Disconnect()
-            dr.Dispose()
             Data_Set = True
         Catch ex As Exception
             'ｴﾗｰ出力
             JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not dr Is Nothing Then dr.Dispose()
+            '------ｺﾈｸｼｮﾝCLOSE-------
+            db.Disconnect()
         End Try
     End Function
 

@@ -417,15 +417,14 @@ Partial Public Class J06002画
                 dbReader.Read()
                 Gamen_Set(dbReader)
             End If
-            ' The connection is closed before the reader is disposed. On an exception neither
-            ' runs, and the error goes straight to JMsgBox.
-            db.Disconnect()
-            dbReader.Dispose()
 
             rtn = True
 
         Catch ex As Exception
             JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not dbReader Is Nothing Then dbReader.Dispose()
+            db.Disconnect()
         End Try
 
         Return rtn

@@ -527,12 +527,12 @@ Partial Public Class J06003画
                 Call Gamen_Set(dr)
             End If
 
-            db.Disconnect()
-            dr.Dispose()
-
             Data_Set = True
         Catch ex As Exception
             JMsgBox("Data_Set", ex.Message) : Exit Function
+        Finally
+            If Not dr Is Nothing Then dr.Dispose()
+            db.Disconnect()
         End Try
     End Function
     ''' <summary>

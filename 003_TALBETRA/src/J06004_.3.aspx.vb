@@ -351,16 +351,16 @@ Partial Public Class J06004画
                 dr.Read()
                 Gamen_Set(dr)
             End If
-            cn.Disconnect()
-            dr.Dispose()
 
-            ' This is reached only if connecting, the query, the read, Gamen_Set and the
-            ' disconnect all succeed.
+            ' This is reached only if connecting, the query, the read and Gamen_Set all succeed.
             flg = True
         Catch ex As Exception
             ' The error is reported and the function returns False. The steps after the failing
             ' call in the Try are skipped.
             JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not dr Is Nothing Then dr.Dispose()
+            cn.Disconnect()
         End Try
 
         Return flg

@@ -515,12 +515,13 @@ Partial Public Class J06005画
                 dr.Read()
                 Gamen_Set(dr)
             End If
-            db1.Disconnect()
-            dr.Dispose()
             Data_Set = True
         Catch ex As Exception
             JMsgBox("Data_Set", ex.Message)
             Exit Function
+        Finally
+            If Not dr Is Nothing Then dr.Dispose()
+            db1.Disconnect()
         End Try
 
     End Function

@@ -190,13 +190,13 @@ Public Class J0600B画
                 Call Gamen_Set(Rd)
             End If
 
-            objDB.Disconnect()
-            Rd.Dispose()
-
             Return True
 
         Catch ex As Exception
             Call JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not Rd Is Nothing Then Rd.Dispose()
+            objDB.Disconnect()
         End Try
 
     End Function

@@ -266,11 +266,12 @@ Public Class J06011Z画
                 OraReader.Read()
                 Gamen_Set(OraReader)
             End If
-            db.Disconnect()
-            OraReader.Dispose()
             ret = True
         Catch ex As Exception
             JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not OraReader Is Nothing Then OraReader.Dispose()
+            db.Disconnect()
         End Try
         Data_Set = ret
     End Function

@@ -358,15 +358,15 @@ Public Class J060111Z画
                 Call Gamen_Set(Rd)
             End If
 
-            objDB.Disconnect()
-            Rd.Dispose()
-
             Data_Set = True
 
         Catch ex As Exception
 
             JMsgBox("Data_Set", ex.Message)
 
+        Finally
+            If Not Rd Is Nothing Then Rd.Dispose()
+            objDB.Disconnect()
         End Try
 
         Return Data_Set

@@ -31,13 +31,13 @@ Partial Public Class J060111画
                 Gamen_Set(dbReader)
             End If
 
-            odbc.Disconnect()
-            dbReader.Dispose()
-
             Data_Set = True
         Catch ex As Exception
 
             JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not dbReader Is Nothing Then dbReader.Dispose()
+            odbc.Disconnect()
         End Try
     End Function
     ''' <summary>

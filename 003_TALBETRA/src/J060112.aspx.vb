@@ -28,11 +28,6 @@ Partial Public Class J060112画
                 dr.Read()
                 Gamen_Set(dr)
             End If
-            ' データベースクローズ
-            db.DisConnect()
-
-            ' データリーダークローズ
-            dr.Dispose()
 
             Data_Set = True
         Catch ex As Exception
@@ -40,6 +35,11 @@ Partial Public Class J060112画
             ' result.
             JMsgBox("Data_Set", ex.Message)
             Exit Function
+        Finally
+            ' データリーダークローズ
+            If Not dr Is Nothing Then dr.Dispose()
+            ' データベースクローズ
+            db.DisConnect()
         End Try
     End Function
     '----------------------------------------

@@ -335,15 +335,14 @@ Public Class J060112Z画
 
             End If
 
-            '切断
-            db_riyou.Disconnect()
-
-            Rs.Dispose()
-
             Ret = True
         Catch ex As Exception
             JMsgBox("Data_Set", ex.Message)
 
+        Finally
+            If Not Rs Is Nothing Then Rs.Dispose()
+            '切断
+            db_riyou.Disconnect()
         End Try
 
         Return Ret

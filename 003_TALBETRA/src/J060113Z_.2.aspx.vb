@@ -352,14 +352,15 @@ Partial Public Class J060113Z画
                 '画面に表示
                 Call Gamen_Set(dr)
             End If
-            db1.Disconnect()
-            dr.Dispose()
             Data_Set = True
         Catch ex As Exception
             ' The display-only overload reports the error in an alert and returns False. The
             ' overload that takes a db logs and rethrows, so that the caller's transaction rolls
             ' back.
             Call JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not dr Is Nothing Then dr.Dispose()
+            db1.Disconnect()
         End Try
     End Function
     ''' <summary>

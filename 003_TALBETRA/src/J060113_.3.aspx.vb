@@ -30,14 +30,13 @@ Partial Public Class J060113画
 
             End If
 
-            db.Disconnect()
-
-            dbReader.Dispose()
-
             RetValue = True
 
         Catch ex As Exception
             JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not dbReader Is Nothing Then dbReader.Dispose()
+            db.Disconnect()
         End Try
 
         Return RetValue

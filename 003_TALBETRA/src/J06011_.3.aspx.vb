@@ -502,15 +502,15 @@ Partial Public Class J06011画
 
             End If
 
-            db_J061.Disconnect()
-            odr.Dispose()
-
             RtnSw = True
 
         Catch ex As Exception
 
             JMsgBox("Data_Set", ex.Message)
 
+        Finally
+            If Not odr Is Nothing Then odr.Dispose()
+            db_J061.Disconnect()
         End Try
 
         Return RtnSw

@@ -435,12 +435,13 @@ Partial Public Class J060121画
                 odr.Read()
                 Gamen_Set(odr)
             End If
-            db.Disconnect()
-            odr.Dispose()
             Data_Set = True
         Catch ex As Exception
             JMsgBox("Data_Set", ex.Message)
             Exit Function
+        Finally
+            If Not odr Is Nothing Then odr.Dispose()
+            db.Disconnect()
         End Try
     End Function
     ''' <summary>

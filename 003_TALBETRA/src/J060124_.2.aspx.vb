@@ -281,11 +281,12 @@ Partial Public Class J060124画
                 Call Gamen_Set(Rd)
             End If
 
-            db.Disconnect()
-            Rd.Dispose()
             Data_Set = True
         Catch ex As Exception
             JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not Rd Is Nothing Then Rd.Dispose()
+            db.Disconnect()
         End Try
     End Function
 

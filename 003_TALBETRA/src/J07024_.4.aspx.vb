@@ -335,9 +335,6 @@ Partial Public Class J07024画
                 Gamen_Set(odr)
             End If
 
-            db_main.Disconnect()
-            odr.Dispose()
-
             Data_Set = True
 
         Catch ex As Exception
@@ -346,6 +343,9 @@ Partial Public Class J07024画
             JMsgBox("Data_Set", ex.Message)
             Exit Function
 
+        Finally
+            If Not odr Is Nothing Then odr.Dispose()
+            db_main.Disconnect()
         End Try
     End Function
 

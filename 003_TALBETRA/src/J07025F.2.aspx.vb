@@ -51,13 +51,13 @@ Partial Class J07025F画
                     Call Gamen_Set(dw)
                 End While
             End If
-            db.Disconnect()
-            dw.Dispose()
             Data_Set = True
         Catch ex As Exception
             '----- ERROR ---------------------------------------------------
             Call JMsgBox("Data_Set", ex.Message)
         Finally
+            If Not dw Is Nothing Then dw.Dispose()
+            db.Disconnect()
         End Try
     End Function
 

@@ -331,8 +331,6 @@ Partial Public Class J07025画
 
             End If
 
-            odbc.Disconnect()
-            sysHDR.Dispose()
             Data_Set = True
             Exit Function
 
@@ -340,6 +338,9 @@ Partial Public Class J07025画
             Call JMsgBox("Data_Set", ex.Message)
             Exit Function
 
+        Finally
+            If Not sysHDR Is Nothing Then sysHDR.Dispose()
+            odbc.Disconnect()
         End Try
 
     End Function

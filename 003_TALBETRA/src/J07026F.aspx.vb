@@ -45,13 +45,14 @@ Partial Public Class J07026F画
                 Loop
             End If
 
-            'データベースクローズ
-            db_riyou.Disconnect()
-            dbReader.Dispose()
             Data_Set_flg = True     ' Data_Set terminates normally
 
         Catch ex As Exception
             JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not dbReader Is Nothing Then dbReader.Dispose()
+            'データベースクローズ
+            db_riyou.Disconnect()
         End Try
         Return Data_Set_flg
     End Function

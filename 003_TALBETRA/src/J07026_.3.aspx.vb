@@ -335,11 +335,12 @@ Partial Public Class J07026画
                 Gamen_Set(dbReader)
             End If
 
-            db.Disconnect()
-            dbReader.Dispose()
             Return True
         Catch ex As Exception
             JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not dbReader Is Nothing Then dbReader.Dispose()
+            db.Disconnect()
         End Try
     End Function
     ''' <summary>

@@ -36,12 +36,6 @@ Partial Public Class J070311F画
                 End While
             End If
 
-            'データベースを閉じる
-            db.Disconnect()
-
-            'データリーダーを閉じる
-            dr.Dispose()
-
             retv = True
 
         Catch ex As Exception
@@ -49,6 +43,11 @@ Partial Public Class J070311F画
             ' The method name is passed as the title of the message box, so the user can tell
             ' which step failed.
             JMsgBox("Data_Set", ex.Message)
+        Finally
+            'データリーダーを閉じる
+            If Not dr Is Nothing Then dr.Dispose()
+            'データベースを閉じる
+            db.Disconnect()
         End Try
         Return retv
     End Function

@@ -345,8 +345,7 @@ Partial Public Class J070311画
         cmdsql = Sql_Select_Set()
 
         Try
-            ' Reader and connection are closed only on success. An exception jumps straight to the
-            ' message.
+            ' Reader and connection are closed in Finally, also after an exception.
             db.Connect("kokuho", "kokuho", "kokuho", -1)
 
             objReader = db.ExecuteSql2(cmdsql, -1)
@@ -356,11 +355,12 @@ Partial Public Class J070311画
                 Call Gamen_Set(objReader)
             End If
 
-            db.Disconnect()
-            objReader.Dispose()
             bRet = True
         Catch ex As Exception
             JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not objReader Is Nothing Then objReader.Dispose()
+            db.Disconnect()
         End Try
 
         Return bRet

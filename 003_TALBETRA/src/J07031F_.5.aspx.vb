@@ -40,14 +40,13 @@ Partial Public Class J07031F画
                 End While
             End If
 
-            ''切断処理
-            db_real.Disconnect()
-
-            dr.Dispose()
-
             Data_Set = True
         Catch ex As Exception
             Call JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not dr Is Nothing Then dr.Dispose()
+            ''切断処理
+            db_real.Disconnect()
         End Try
 
     End Function

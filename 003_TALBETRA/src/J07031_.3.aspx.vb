@@ -337,15 +337,15 @@ Partial Public Class J07031画
                 Gamen_Set(objReader)
             End If
 
-            db.Disconnect()
-            objReader.Dispose()
-
             Data_Set = True
 
         Catch ex As Exception
             ' After the message the exception is not rethrown, so callers see only the False
             ' return.
             JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not objReader Is Nothing Then objReader.Dispose()
+            db.Disconnect()
         End Try
 
     End Function

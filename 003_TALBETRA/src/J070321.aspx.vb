@@ -355,11 +355,12 @@ Partial Public Class J070321画
                 'Nothingデータ
             End If
 
-            odbp.Disconnect()
-            dr.Dispose()
             r = True
         Catch oExcept As Exception
             JMsgBox("Data_Set", oExcept.Message)
+        Finally
+            If Not dr Is Nothing Then dr.Dispose()
+            odbp.Disconnect()
         End Try
 
         Return r                                            '終了

@@ -39,16 +39,15 @@ Partial Public Class J070321F画
 
             End If
 
-            '切断
-            db.Disconnect()
-
-            'リーダーを閉じる
-            Reader.Dispose()
-
             NoErrSw = True
 
         Catch ex As Exception
             Call JMsgBox("Data_Set", ex.Message)
+        Finally
+            'リーダーを閉じる
+            If Not Reader Is Nothing Then Reader.Dispose()
+            '切断
+            db.Disconnect()
         End Try
 
         Return NoErrSw

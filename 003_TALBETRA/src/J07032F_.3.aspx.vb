@@ -33,13 +33,12 @@ Partial Public Class J07032F画
                     Gamen_Set(dr)
                 End While
             End If
-            ' The connection is closed before the reader is disposed. On an exception, neither
-            ' happens here, and the message box is shown with False returned.
-            db.Disconnect()
-            dr.Dispose()
             ret = True
         Catch ex As Exception
             JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not dr Is Nothing Then dr.Dispose()
+            db.Disconnect()
         End Try
 
         Return ret

@@ -332,13 +332,14 @@ Partial Public Class J07032画
                 'データをセットする
                 Call Gamen_Set(dr)
             End If
-            db.Disconnect()
-            dr.Dispose()
             fn_rtn = True
 
         Catch ex As Exception
             ' The exception is reported here and not rethrown, so the caller sees only False.
             JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not dr Is Nothing Then dr.Dispose()
+            db.Disconnect()
         End Try
         Return fn_rtn
     End Function

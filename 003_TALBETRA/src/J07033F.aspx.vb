@@ -58,11 +58,12 @@ Partial Public Class J07033F画
                     Call Gamen_Set(dr)
                 End While
             End If
-            db.Disconnect()
-            dr.Dispose()
             Data_Set = True
         Catch ex As Exception
             Call JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not dr Is Nothing Then dr.Dispose()
+            db.Disconnect()
         End Try
     End Function
     ''' <summary>

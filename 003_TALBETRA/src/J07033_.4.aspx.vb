@@ -334,11 +334,12 @@ Partial Public Class J07033画
                 dr.Read()                                                   'データを１レコード取得
                 Call Gamen_Set(dr)                                          'データセット
             End If
-            db.Disconnect()                                                 'DB切断
-            dr.Dispose()
             RtValue = True
         Catch ex As Exception
             Call JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not dr Is Nothing Then dr.Dispose()
+            db.Disconnect()                                                 'DB切断
         End Try
         Return RtValue
 

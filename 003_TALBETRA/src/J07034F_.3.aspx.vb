@@ -42,14 +42,15 @@ Partial Public Class J07034F画
                 End While
             End If
 
-            db.Disconnect()
-            rd.Dispose()
             rc = True
 
         Catch ex As Exception
             ' Only the message is shown here; the exception does not reach the caller.
             JMsgBox("Data_Set", ex.Message)
 
+        Finally
+            If Not rd Is Nothing Then rd.Dispose()
+            db.Disconnect()
         End Try
         Return rc
     End Function

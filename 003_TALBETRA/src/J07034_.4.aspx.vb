@@ -834,13 +834,14 @@ Partial Public Class J07034画
                 dr.Read()
                 Gamen_Set(dr)
             End If
-            cn.Disconnect()
-            dr.Dispose()
 
             Data_Set = True
 
         Catch ex As Exception
             Call JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not dr Is Nothing Then dr.Dispose()
+            cn.Disconnect()
         End Try
 
     End Function

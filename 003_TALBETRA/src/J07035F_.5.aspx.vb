@@ -34,13 +34,13 @@ Partial Public Class J07035F画
                 Loop
             End If
 
-            db.Disconnect()         ''切断//
-            dr.Dispose()            'リーダー破棄//
-
             Data_Set = True         ''戻り値設定//
 
         Catch oExcept As Exception
             JMsgBox("Data_Set", oExcept.Message)
+        Finally
+            If Not dr Is Nothing Then dr.Dispose()
+            db.Disconnect()         ''切断//
         End Try
     End Function
 

@@ -322,18 +322,16 @@ Partial Public Class J07035画
                 Gamen_Set(MyOdbcAdapter)
             End If
 
-            'データベースをクローズする
-            MyDB.Disconnect()
-            ' The reader is disposed after Disconnect. Any change that makes Gamen_Set read lazily
-            ' must keep the reads before this point.
-            MyOdbcAdapter.Dispose()
-
             ' True means the query ran without error, not that a record was found.
             r = True
 
         Catch ex As Exception
             ' The user sees the exception text. This overload writes no log entry.
             JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not MyOdbcAdapter Is Nothing Then MyOdbcAdapter.Dispose()
+            'データベースをクローズする
+            MyDB.Disconnect()
         End Try
 
         Return r

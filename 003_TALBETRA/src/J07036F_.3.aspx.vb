@@ -45,12 +45,12 @@ Partial Public Class J07036F画 : Inherits System.Web.UI.Page
                 End While
             End If
 
-            db.Disconnect()
-            dr.Dispose()
-
             bRtn = True
         Catch ex As Exception
             JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not dr Is Nothing Then dr.Dispose()
+            db.Disconnect()
         End Try
         Return bRtn
     End Function

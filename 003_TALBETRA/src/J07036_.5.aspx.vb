@@ -323,12 +323,13 @@ Partial Public Class J07036画
 
             End If
 
-            Db.Disconnect()
-            Jdr.Dispose()           'DataReader開放
             Data_Set = True
         Catch ex As Exception
             JMsgBox("Data_Set", ex.Message)
             Exit Function
+        Finally
+            If Not Jdr Is Nothing Then Jdr.Dispose()
+            Db.Disconnect()
         End Try
 
     End Function

@@ -50,13 +50,14 @@ Partial Public Class J070411F画
             Else
             End If
 
-            ' リソースの解放
-            db.Disconnect()     'DB切断
-            rd.Dispose()
             rst = True
 
         Catch ex As Exception
             JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not rd Is Nothing Then rd.Dispose()
+            ' リソースの解放
+            db.Disconnect()     'DB切断
         End Try
         '---------------------------------------------------------------------------------
         Return rst

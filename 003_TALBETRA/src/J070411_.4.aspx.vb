@@ -367,10 +367,6 @@ Partial Public Class J070411画
                 Call Gamen_Set(dbReader)
             End If
 
-            db.Disconnect()
-
-            dbReader.Dispose()
-
             ret = True
 
         Catch ex As Exception
@@ -378,6 +374,9 @@ Partial Public Class J070411画
             ' method.
             JMsgBox("Data_Set", ex.Message)
 
+        Finally
+            If Not dbReader Is Nothing Then dbReader.Dispose()
+            db.Disconnect()
         End Try
 
         Return ret

@@ -41,13 +41,14 @@ Partial Public Class J07041F画
                     Call Gamen_Set(dr)
                 End While
             End If
-            db.Disconnect()
-            dr.Dispose()
             Return True
 
         Catch ex As Exception
             ' On any failure the function returns the False set at the top.
             JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not dr Is Nothing Then dr.Dispose()
+            db.Disconnect()
         End Try
     End Function
 

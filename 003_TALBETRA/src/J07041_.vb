@@ -349,12 +349,13 @@ Partial Public Class J07041画
                 Gamen_Set(rd)
             End If
 
-            cn.Disconnect()
-            rd.Dispose()
             strRet = True
 
         Catch ex As Exception
             JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not rd Is Nothing Then rd.Dispose()
+            cn.Disconnect()
         End Try
 
         Return strRet

@@ -43,11 +43,12 @@ Partial Public Class J07043F画
                     Gamen_Set(dr)
                 End While
             End If
-            db.Disconnect()
-            dr.Dispose()
             result = True
         Catch ex As Exception
             JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not dr Is Nothing Then dr.Dispose()
+            db.Disconnect()
         End Try
         Return result
     End Function

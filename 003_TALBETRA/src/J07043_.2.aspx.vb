@@ -346,17 +346,17 @@ Partial Public Class J07043画
 
             End If
 
-            '切断
-            db.Disconnect()
-
-            'OdbcDataReaderクローズ
-            dr.Dispose()
             ' True means the query ran, not that a row was found.
             fg_rtn = True
         Catch oExcept As Exception
             ' On error a message is shown and False returned; Page_Load does not look at the
             ' result.
             JMsgBox("Data_Set", oExcept.Message)
+        Finally
+            'OdbcDataReaderクローズ
+            If Not dr Is Nothing Then dr.Dispose()
+            '切断
+            db.Disconnect()
         End Try
         Return fg_rtn
     End Function

@@ -77,14 +77,14 @@ Partial Public Class J07045F画
                 End While
             End If
 
-            'DB切断
-            db.Disconnect()
-            dr.Dispose()
-
             Data_Set = True
 
         Catch oExcept As Exception
             JMsgBox("Data_Set", oExcept.Message)
+        Finally
+            If Not dr Is Nothing Then dr.Dispose()
+            'DB切断
+            db.Disconnect()
         End Try
 
     End Function

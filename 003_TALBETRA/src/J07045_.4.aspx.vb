@@ -348,14 +348,14 @@ Partial Public Class J07045画
 
             End If
 
-            db.Disconnect()
-            da.Dispose()
-
             ret = True
         Catch ex As Exception
 
             Call JMsgBox("Data_Set", ex.Message)
 
+        Finally
+            If Not da Is Nothing Then da.Dispose()
+            db.Disconnect()
         End Try
 
         Return ret

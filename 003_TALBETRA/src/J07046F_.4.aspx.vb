@@ -41,12 +41,12 @@ Partial Public Class J07046F画
                 End While
             End If
 
-            db.Disconnect()
-
-            dr.Dispose()
             bRtn = True
         Catch ex As Exception
             JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not dr Is Nothing Then dr.Dispose()
+            db.Disconnect()
         End Try
 
         Return bRtn

@@ -330,14 +330,14 @@ Partial Public Class J07046画
                 '画面項目をセット
                 Gamen_Set(dbReader)
             End If
-            db.Disconnect()
-
-            dbReader.Dispose()
 
             ' True means the read ran without error, including when no row was found.
             rtn = True
         Catch ex As Exception
             JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not dbReader Is Nothing Then dbReader.Dispose()
+            db.Disconnect()
         End Try
 
         Return rtn

@@ -41,12 +41,13 @@ Partial Public Class J0801F画
                     Gamen_Set(dr)
                 End While
             End If
-            db.Disconnect()
-            dr.Dispose()
             Data_Set = True
         Catch ex As Exception
             '例外が発生した時の処理
             Call JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not dr Is Nothing Then dr.Dispose()
+            db.Disconnect()
         End Try
 
     End Function

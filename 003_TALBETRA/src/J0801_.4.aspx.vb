@@ -335,14 +335,14 @@ Partial Public Class J0801画
                 Call Gamen_Set(ｄｒ)                              '画面項目へのデータセット
             End If
 
-            db.Disconnect()                                     'ODBCデータソース切断
-
-            ｄｒ.Dispose()
             rc = True
         Catch ex As Exception
             ' On any failure the error is shown to the user and False is returned; the screen
             ' stays as it was before loading.
             Call JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not ｄｒ Is Nothing Then ｄｒ.Dispose()
+            db.Disconnect()                                     'ODBCデータソース切断
         End Try
 
         Return rc

@@ -43,14 +43,15 @@ Partial Public Class J08021FZ画
                     Gamen_Set(dr)
                 End While
             End If
-            db.Disconnect()
-            dr.Dispose()
 
             rtn = True
 
         Catch ex As Exception
             JMsgBox("Data_Set", ex.Message)
 
+        Finally
+            If Not dr Is Nothing Then dr.Dispose()
+            db.Disconnect()
         End Try
 
         Return rtn

@@ -42,11 +42,12 @@ Partial Public Class J08021F画
                     Gamen_Set(myRead)
                 Loop
             End If
-            db1.Disconnect()
-            myRead.Dispose()
             RET = True
         Catch ex As Exception
             JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not myRead Is Nothing Then myRead.Dispose()
+            db1.Disconnect()
         End Try
         Return RET
     End Function

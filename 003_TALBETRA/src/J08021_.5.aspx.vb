@@ -324,11 +324,12 @@ Partial Public Class J08021画
                 reader.Read()
                 Gamen_Set(reader)
             End If
-            cn.Disconnect()
-            reader.Dispose()
             Data_Set = True
         Catch ex As Exception
             Call JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not reader Is Nothing Then reader.Dispose()
+            cn.Disconnect()
         End Try
     End Function
 

@@ -326,15 +326,15 @@ Partial Public Class J08022画
                 Call Gamen_Set(dr)
             End If
 
-            'DB切断
-            Call db.Disconnect()
-            dr.Dispose()
-
             'データ設定処理(正常設定終了)
             Return True
         Catch ex As Exception
             ' The error is shown to the user and the method falls through to return False.
             Call JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not dr Is Nothing Then dr.Dispose()
+            'DB切断
+            Call db.Disconnect()
         End Try
 
         'データ設定処理(異常設定終了)

@@ -44,14 +44,14 @@ Partial Public Class J08022F画
                     Gamen_Set(RS)
                 End While
             End If
-            '   DB切断
-            db1.Disconnect()
-
-            RS.Dispose()
 
             RtnCode = True
         Catch odbcEx As Exception
             JMsgBox("Data_Set", odbcEx.Message)
+        Finally
+            If Not RS Is Nothing Then RS.Dispose()
+            '   DB切断
+            db1.Disconnect()
         End Try
 
         Return RtnCode

@@ -358,15 +358,13 @@ Partial Public Class J08031画
                 Gamen_Set(dr)
             End If
 
-            ' On an exception the Catch does not disconnect or dispose the reader.
-            db.Disconnect()
-
-            dr.Dispose()
-
             ret = True
 
         Catch ex As Exception
             Call JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not dr Is Nothing Then dr.Dispose()
+            db.Disconnect()
         End Try
 
         Return ret

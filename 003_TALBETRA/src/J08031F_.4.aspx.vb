@@ -24,7 +24,7 @@ Partial Public Class J08031F画
         ' SQL文の設定
         SQLStr = Sql_Select_Set()
 
-        ' Opens its own connection. Disconnect and Dispose are reached only on the success path.
+        ' Opens its own connection. Finally disposes the reader and disconnects on every path.
         Try
             'DBをOpen
             db.Connect("kokuho", "kokuho", "kokuho", -1)
@@ -41,14 +41,15 @@ Partial Public Class J08031F画
                 Loop
             End If
 
-            '成功
-            '切断
-            db.Disconnect()
-            rs.Dispose()
             ret = True
 
         Catch ex As Exception
             JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not rs Is Nothing Then rs.Dispose()
+            '成功
+            '切断
+            db.Disconnect()
         End Try
 
         '戻り値

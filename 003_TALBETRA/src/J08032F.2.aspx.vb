@@ -40,14 +40,15 @@ Partial Public Class J08032F画
                     Gamen_Set(dbReader)
                 End While
             End If
-            db_appl.Disconnect()
-            dbReader.Dispose()
 
             rtn = True
 
         Catch ex As Exception
             JMsgBox("Data_Set", ex.Message)
 
+        Finally
+            If Not dbReader Is Nothing Then dbReader.Dispose()
+            db_appl.Disconnect()
         End Try
 
         Return rtn

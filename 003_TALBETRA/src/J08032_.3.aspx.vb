@@ -329,13 +329,14 @@ Partial Public Class J08032画
                 ds.Read()
                 Call Gamen_Set(ds)
             End If
-            db.Disconnect()
-            ds.Dispose()
 
             Data_Set = True
 
         Catch ex As Exception
             JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not ds Is Nothing Then ds.Dispose()
+            db.Disconnect()
         End Try
 
     End Function

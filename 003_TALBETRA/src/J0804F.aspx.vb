@@ -48,14 +48,15 @@ Partial Public Class J0804F画
                     Gamen_Set(dbReader)
                 End While
             End If
-            'DB切断
-            objDb.Disconnect()
-            dbReader.Dispose()
 
             Data_Set = True
 
         Catch ex As Exception
             Call JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not dbReader Is Nothing Then dbReader.Dispose()
+            'DB切断
+            objDb.Disconnect()
         End Try
 
     End Function

@@ -331,12 +331,13 @@ Partial Public Class J0804画
                 Gamen_Set(myReader)
 
             End If
-            objDb.Disconnect()
-            myReader.Dispose()
 
             blnRtn = True
         Catch ex As Exception
             JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not myReader Is Nothing Then myReader.Dispose()
+            objDb.Disconnect()
         End Try
 
 

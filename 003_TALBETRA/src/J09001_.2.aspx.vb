@@ -245,13 +245,12 @@ Partial Public Class J09001画
 
             End If
 
-            CN.Disconnect()
-
-            dr.Dispose()
-
             Data_Set = True
         Catch ex As Exception
             JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not dr Is Nothing Then dr.Dispose()
+            CN.Disconnect()
         End Try
 
     End Function

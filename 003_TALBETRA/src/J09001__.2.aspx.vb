@@ -220,12 +220,13 @@ Public Class J09001公画
                 Gamen_Set(OdbcDR)
             End If
 
-            db.Disconnect()
-            OdbcDR.Dispose()
             Data_Set = True
         Catch ex As Exception
 
             JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not OdbcDR Is Nothing Then OdbcDR.Dispose()
+            db.Disconnect()
         End Try
 
     End Function

@@ -202,13 +202,13 @@ Public Class J09002画
                 Call Gamen_Set(Rd)
             End If
 
-            db1.Disconnect()
-            Rd.Dispose()
-
             Data_Set = True
 
         Catch ex As Exception
             JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not Rd Is Nothing Then Rd.Dispose()
+            db1.Disconnect()
         End Try
     End Function
 

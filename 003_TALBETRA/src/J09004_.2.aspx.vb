@@ -155,11 +155,12 @@ Public Class J09004画
                 Rd.Read()
                 Gamen_Set(Rd)
             End If
-            MyDB.Disconnect()
-            Rd.Dispose()
             Data_Set = True
         Catch ex As Exception
             JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not Rd Is Nothing Then Rd.Dispose()
+            MyDB.Disconnect()
         End Try
     End Function
     ''' <summary>

@@ -168,11 +168,12 @@ Public Class J09006画
                 Rd.Read()
                 Gamen_Set(Rd)
             End If
-            DbAccess.Disconnect()
-            Rd.Dispose()
             Data_Set = True
         Catch ex As Exception
             JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not Rd Is Nothing Then Rd.Dispose()
+            DbAccess.Disconnect()
         End Try
     End Function
     ''' <summary>

@@ -440,9 +440,6 @@ Partial Public Class J090111画
                 dr.Read()
                 Call Gamen_Set(dr)      '画面へのセットアップ
             End If
-            ' The connection is closed only on the success path.
-            db.Disconnect()
-            dr.Dispose()
             rtn = True
 
         Catch ex As Exception
@@ -450,6 +447,9 @@ Partial Public Class J090111画
             ' 例外が発生した時の処理
             '--------------------------------------------------------------------------------
             Call JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not dr Is Nothing Then dr.Dispose()
+            db.Disconnect()
         End Try
 
         Return rtn

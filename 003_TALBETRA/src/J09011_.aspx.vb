@@ -187,14 +187,15 @@ Public Class J09011画
                 Rd.Read()
                 Call Gamen_Set(Rd)
             End If
-            db.Disconnect()
-            Rd.Dispose()
 
             Data_Set = True
 
         Catch ex As Exception
             '異常
             Call JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not Rd Is Nothing Then Rd.Dispose()
+            db.Disconnect()
         End Try
 
     End Function

@@ -319,14 +319,15 @@ Partial Public Class J090121画
                 Gamen_Set(rs)
             End If
 
-            db.Disconnect()
-            rs.Dispose()
             Data_Set = True
         Catch ex As Exception
             ' The error is shown to the user and False is returned. The caller in Page_Load
             ' ignores the return value, so the page still renders.
             JMsgBox("Data_Set", ex.Message)
             Exit Function
+        Finally
+            If Not rs Is Nothing Then rs.Dispose()
+            db.Disconnect()
         End Try
 
     End Function

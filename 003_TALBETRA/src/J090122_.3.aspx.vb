@@ -250,13 +250,14 @@ Partial Public Class J090122画
                 dRead.Read()
                 Gamen_Set(dRead)
             End If
-            db.Disconnect()
-            dRead.Dispose()
             ' True means the read finished, whether or not a row was found.
             Data_Set = True
         Catch ex As Exception
             JMsgBox("Data_Set", ex.Message)
             Exit Function
+        Finally
+            If Not dRead Is Nothing Then dRead.Dispose()
+            db.Disconnect()
         End Try
     End Function
 

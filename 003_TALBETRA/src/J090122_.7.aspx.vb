@@ -160,11 +160,12 @@ Public Class J09012画
                 Gamen_Set(r)
             End If
 
-            myDBA.Disconnect()
-            r.Dispose()
             Data_Set = True
         Catch ex As Exception
             JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not r Is Nothing Then r.Dispose()
+            myDBA.Disconnect()
         End Try
     End Function
 

@@ -194,13 +194,14 @@ Public Class J10画
                 Rd.Read()
                 Gamen_Set(Rd)
             End If
-            db.Disconnect()     '' ＤＢの切断
-            Rd.Dispose()
             Data_Set = True
         Catch ex As Exception
             ' The error is shown to the user and the function returns False. Page_Load does not
             ' check the return value.
             JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not Rd Is Nothing Then Rd.Dispose()
+            db.Disconnect()     '' ＤＢの切断
         End Try
     End Function
     ''' <summary>

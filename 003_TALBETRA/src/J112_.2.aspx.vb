@@ -194,13 +194,14 @@ Public Class J112画
                 dr.Read()
                 Gamen_Set(dr)                                                           '画面設定
             End If
-            db_appl.Disconnect()
-            dr.Dispose()
             ret = True
         Catch myException As Exception
             ' This overload shows the error in an alert and returns False instead of rethrowing,
             ' because it runs outside any transaction.
             JMsgBox("Data_Set", myException.Message)
+        Finally
+            If Not dr Is Nothing Then dr.Dispose()
+            db_appl.Disconnect()
         End Try
         Return ret
     End Function

@@ -322,10 +322,6 @@ Partial Public Class J11画
                 '画面へデータを表示
                 Call Gamen_Set(odr)
             End If
-            db1.Disconnect()
-
-            '終了処理
-            odr.Dispose()
 
             ' When HasRows is False the fields are left as rendered and the result is still True.
             rtn = True
@@ -335,6 +331,10 @@ Partial Public Class J11画
             Call JMsgBox("Data_Set", ex.Message)
             Exit Function
 
+        Finally
+            '終了処理
+            If Not odr Is Nothing Then odr.Dispose()
+            db1.Disconnect()
         End Try
 
         Return rtn

@@ -226,13 +226,13 @@ Public Class JB51画
                 Call Gamen_Set(myReader)
             End If
 
-            MyDB.Disconnect()
-            myReader.Dispose()
-
             Data_Set = True    '正常読込
 
         Catch ex As Exception
             Call JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not myReader Is Nothing Then myReader.Dispose()
+            MyDB.Disconnect()
         End Try
 
     End Function

@@ -340,14 +340,14 @@ Partial Public Class JB521画
                 Gamen_Set(MyDataReader) '画面セット
 
             End If
-            ' The connection is closed before the reader is disposed.
-            cm.Disconnect()
 
-            MyDataReader.Dispose()
             rtn = True
 
         Catch ex As Exception
             JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not MyDataReader Is Nothing Then MyDataReader.Dispose()
+            cm.Disconnect()
         End Try
 
         Data_Set = rtn

@@ -318,15 +318,15 @@ Partial Public Class JB522画
             Else
             End If
 
-            Call dbKokuho.Disconnect()
-            odbReader.Dispose()
-
             intRtn = True
 
         Catch ex As Exception
 
             JMsgBox("Data_Set", ex.Message)
 
+        Finally
+            If Not odbReader Is Nothing Then odbReader.Dispose()
+            Call dbKokuho.Disconnect()
         End Try
 
         ' The result is False only when an exception was caught and shown. Page_Load does not look

@@ -243,12 +243,13 @@ Partial Public Class JB523画
                 '画面展開
                 Gamen_Set(MainDataAdapter)
             End If
-            win.Disconnect()
-            MainDataAdapter.Dispose()
             Data_Set = True
         Catch myerror As Exception
             Call JMsgBox("Data_Set", myerror.Message)
             Exit Function
+        Finally
+            If Not MainDataAdapter Is Nothing Then MainDataAdapter.Dispose()
+            win.Disconnect()
         End Try
     End Function
 

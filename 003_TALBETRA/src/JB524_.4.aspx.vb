@@ -308,15 +308,14 @@ Partial Public Class JB524画
                 '画面セット
                 Gamen_Set(ODR)
             End If
-            ' The reader and connection are released only on the normal path. They are not
-            ' released when an exception reaches the handler.
-            cn.Disconnect()
-            ODR.Dispose()
 
             rtn = True
 
         Catch ex As Exception
             JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not ODR Is Nothing Then ODR.Dispose()
+            cn.Disconnect()
         End Try
 
         Return rtn

@@ -292,14 +292,14 @@ Partial Public Class JB525画
                 'テキストボックスセット
                 Gamen_Set(OdbcReader)
             End If
-            ' The connection closes before the reader is disposed, on the success path only.
-            OdbcDB.Disconnect()
-            OdbcReader.Dispose()
             rtn = True
         Catch ex As Exception
             ' Errors are shown to the user and the method returns False. The page still renders
             ' with whatever values were set before the failure.
             JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not OdbcReader Is Nothing Then OdbcReader.Dispose()
+            OdbcDB.Disconnect()
         End Try
         Return rtn
     End Function

@@ -256,14 +256,15 @@ Partial Public Class JB526画
                 dbReader.Read()
                 Gamen_Set(dbReader)    '画面表示
             End If
-            cn.Disconnect()
-            dbReader.Dispose()
             Data_Set = True
         Catch ex As Exception
             'テーブル排他中 が発生したときの処理
             'CTI-SePT対応（10月版該当機能）--------------------------Start
             Call JMsgBox("Data_Set", ex.Message)
             'CTI-SePT対応（10月版該当機能）--------------------------End
+        Finally
+            If Not dbReader Is Nothing Then dbReader.Dispose()
+            cn.Disconnect()
         End Try
     End Function
     ''' <summary>

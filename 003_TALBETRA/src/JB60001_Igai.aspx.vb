@@ -204,12 +204,13 @@ Public Class JB61画
                 Gamen_Set(Rs)
             End If
 
-            OdbcDb.Disconnect()
-            Rs.Dispose()
             Data_Set = True
         Catch ex As Exception
             ' The error is shown as an alert and the function returns False.
             JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not Rs Is Nothing Then Rs.Dispose()
+            OdbcDb.Disconnect()
         End Try
 
         Return Data_Set

@@ -206,12 +206,13 @@ Partial Public Class JB62画
                 '画面セット 
                 Call Gamen_Set(dr)
             End If
-            'ﾃﾞｰﾀﾍﾞｰｽCLOSE
-            cn.Disconnect()
-            dr.Dispose()
             Data_Set = True
         Catch ex As Exception
             Call JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not dr Is Nothing Then dr.Dispose()
+            'ﾃﾞｰﾀﾍﾞｰｽCLOSE
+            cn.Disconnect()
         End Try
     End Function
     Private Function Data_Update() As Boolean

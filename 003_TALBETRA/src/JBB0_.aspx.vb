@@ -244,12 +244,13 @@ Partial Public Class JBB0画
                 objReader.Read()
                 Gamen_Set(objReader)
             End If
-            dbIF.Disconnect()
 
-            objReader.Dispose()
             Data_Set = True
         Catch ex As Exception
             Call JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not objReader Is Nothing Then objReader.Dispose()
+            dbIF.Disconnect()
         End Try
 
     End Function

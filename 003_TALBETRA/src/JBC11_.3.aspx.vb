@@ -436,15 +436,14 @@ Partial Public Class JBC11画
                 Gamen_Set(dr)
             End If
 
-            udb.Disconnect()
-            dr.Dispose()
-
             Data_Set = True
             Exit Function
         Catch ex As Exception
             '例外が発生した時の処理
             JMsgBox("Data_Set", ex.Message)
         Finally
+            If Not dr Is Nothing Then dr.Dispose()
+            udb.Disconnect()
 
         End Try
 

@@ -212,9 +212,6 @@ Public Class JBC12画
 
             End If
 
-            WW_DbAccess.Disconnect()
-
-            WW_Datareader.Dispose()
             WW_Ret = True
 
         Catch ex As Exception
@@ -222,6 +219,9 @@ Public Class JBC12画
             ' with whatever was filled in.
             Call JMsgBox("Data_Set", ex.Message)
 
+        Finally
+            If Not WW_Datareader Is Nothing Then WW_Datareader.Dispose()
+            WW_DbAccess.Disconnect()
         End Try
 
         Return WW_Ret

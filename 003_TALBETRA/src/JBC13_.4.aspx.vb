@@ -350,18 +350,16 @@ Partial Public Class JBC13画
                 Gamen_Set(myReader)
             End If
 
-            'データベースのクローズ処理
-            MyDB.Disconnect()
-
-            myReader.Dispose()
-
             ' Any exception before this point leaves the result False and shows the error message.
-            ' In that case the reader and the connection are not closed here.
             Data_Set = True
 
         Catch myException As Exception
             'エラーメッセージの編集
             JMsgBox("Data_Set", myException.Message)
+        Finally
+            If Not myReader Is Nothing Then myReader.Dispose()
+            'データベースのクローズ処理
+            MyDB.Disconnect()
         End Try
 
     End Function

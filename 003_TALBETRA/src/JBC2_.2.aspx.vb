@@ -182,14 +182,14 @@ Public Class JBC2画
                 Call Gamen_Set(lcRd)
             End If
 
-            '切断処理
-            con.Disconnect()
-            lcRd.Dispose()
-
             ret = True
         Catch ex As Exception
             ' Errors appear as a browser alert and the function returns False.
             JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not lcRd Is Nothing Then lcRd.Dispose()
+            '切断処理
+            con.Disconnect()
         End Try
 
         Return ret

@@ -220,14 +220,15 @@ Public Class JBG公画
                 'データを画面にセット
                 Call Gamen_Set(Rs)
             End If
-            'データベース切断
-            Call Db.Disconnect()
-            Rs.Dispose()
             ' Returns True even when no row was found. Errors are only shown as an alert and are
             ' not rethrown.
             rtn = True
         Catch ex As Exception
             Call JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not Rs Is Nothing Then Rs.Dispose()
+            'データベース切断
+            Call Db.Disconnect()
         End Try
 
         Return rtn

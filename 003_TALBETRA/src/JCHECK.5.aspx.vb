@@ -70,14 +70,13 @@ Partial Public Class JCHECK
 
             End If
 
-            odbcdb.Disconnect()
-            OdbcReader.Dispose()
-
         Catch ex As Exception
             ' Updates already run stay in place; rows after the failing one are left unchanged.
             JMsgBox2("Prs_JSKCK", ex.Message)
             Exit Sub
         Finally
+            If Not OdbcReader Is Nothing Then OdbcReader.Dispose()
+            odbcdb.Disconnect()
 
         End Try
 

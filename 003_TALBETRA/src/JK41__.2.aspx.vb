@@ -182,11 +182,12 @@ Public Class JK41公画
 
                 Gamen_Set(dr)
             End If
-            db.Disconnect()
-            dr.Dispose()
             Data_Set = True
         Catch ex As Exception
             JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not dr Is Nothing Then dr.Dispose()
+            db.Disconnect()
         End Try
     End Function
     Private Function Sql_Select_Set() As String

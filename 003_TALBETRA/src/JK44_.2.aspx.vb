@@ -199,12 +199,6 @@ Public Class JK44画
                 Call Gamen_Set(Rd)
             End If
 
-            'データベースのクローズ処理
-            db.Disconnect()
-
-            'オブジェクト廃棄
-            Rd.Dispose()
-
             ' 戻り値の設定
             Data_Set = True
 
@@ -212,6 +206,11 @@ Public Class JK44画
             ' This overload shows the error as an alert. The overload taking db logs and rethrows
             ' instead, so a surrounding transaction can roll back.
             Call JMsgBox("Data_Set", ex.Message)
+        Finally
+            'オブジェクト廃棄
+            If Not Rd Is Nothing Then Rd.Dispose()
+            'データベースのクローズ処理
+            db.Disconnect()
         End Try
 
     End Function

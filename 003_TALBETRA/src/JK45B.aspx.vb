@@ -149,8 +149,6 @@ Public Class JK45B画
                 Rd.Read()
                 Call Gamen_Set(Rd)
             End If
-            dbKokuho.Disconnect()
-            Rd.Dispose()
 
             Data_Set = True
 
@@ -158,6 +156,9 @@ Public Class JK45B画
             ' The error is shown to the user instead of thrown, and the function returns False.
             JMsgBox("Data_Set", ex.Message)
             Exit Function
+        Finally
+            If Not Rd Is Nothing Then Rd.Dispose()
+            dbKokuho.Disconnect()
         End Try
     End Function
 

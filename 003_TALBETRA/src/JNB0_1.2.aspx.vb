@@ -166,13 +166,14 @@ Public Class JNB0画1
                 ''//画面表示
                 Gamen_Set(Rd)
             End If
-            db.Disconnect()
-            Rd.Dispose()
             ''//データベース接続終了
             ret = True
         Catch ex As Exception
             ' Errors are shown to the user and the method returns False. Nothing is rethrown.
             Call JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not Rd Is Nothing Then Rd.Dispose()
+            db.Disconnect()
         End Try
         Return ret
     End Function

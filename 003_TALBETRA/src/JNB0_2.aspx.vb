@@ -224,12 +224,13 @@ Public Class JNB0画2
                 Gamen_Set(rd)
             End If
 
-            db.Disconnect()
-            rd.Dispose()
             rtn = True
 
         Catch ex As Exception
             JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not rd Is Nothing Then rd.Dispose()
+            db.Disconnect()
         End Try
 
         Return rtn

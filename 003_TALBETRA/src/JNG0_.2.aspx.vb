@@ -229,14 +229,14 @@ Public Class JNG0画
                 dr.Read()
                 Gamen_Set(dr)
             End If
-            Db.Disconnect()
-
-            dr.Dispose()
 
             Data_Set = True
         Catch ex As Exception
             JMsgBox("Data_Set", ex.Message)
             Exit Function
+        Finally
+            If Not dr Is Nothing Then dr.Dispose()
+            Db.Disconnect()
         End Try
     End Function
 

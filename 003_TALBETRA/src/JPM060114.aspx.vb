@@ -491,15 +491,14 @@ Partial Public Class J060114画
                 Gamen_Set(dtReader)
             End If
 
-            db.Disconnect()
-
-            'レコードセットクローズ
-            dtReader.Dispose()
-
             blnOk = True
         Catch ex As Exception
             JMsgBox("Data_Set", ex.Message)
             Exit Function
+        Finally
+            'レコードセットクローズ
+            If Not dtReader Is Nothing Then dtReader.Dispose()
+            db.Disconnect()
         End Try
 
         Data_Set = blnOk

@@ -1262,14 +1262,14 @@ Public Class JSUMM
                     End If
                 End While
             End If
-            odbcDB.Disconnect()
-            rDr.Dispose()
         Catch ex As Exception
             ' The error is caught here and shown as a script alert, so it is not passed back to
             ' Sum01 or Sum02.
             JMsgBox2("Prs_JSK集", ex.Message)
             Exit Sub
         Finally
+            If Not rDr Is Nothing Then rDr.Dispose()
+            odbcDB.Disconnect()
 
         End Try
 

@@ -408,13 +408,13 @@ Partial Public Class TALRORA11画
                 Gamen_Set(dt)
             End If
 
-            'データベースの切断
-            odbc.Disconnect()
-            dt.Dispose()
-
             Data_Set = True
         Catch ex As Exception
             JMsgBox("Data_Set", ex.Message) 'メッセージ表示
+        Finally
+            If Not dt Is Nothing Then dt.Dispose()
+            'データベースの切断
+            odbc.Disconnect()
         End Try
     End Function
 

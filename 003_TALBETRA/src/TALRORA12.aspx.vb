@@ -167,11 +167,12 @@ Public Class TALRORA12画
                 Rs.Read()
                 Gamen_Set(Rs)
             End If
-            db.Disconnect()
-            Rs.Dispose()
             Data_Set = True
         Catch oExcept As Exception
             JMsgBox("Data_Set", oExcept.Message)
+        Finally
+            If Not Rs Is Nothing Then Rs.Dispose()
+            db.Disconnect()
         End Try
 
     End Function

@@ -334,10 +334,6 @@ Partial Public Class TALRORA13画
 
             End If
 
-            ' On success the connection is closed here. Errors are only shown to the user, and the
-            ' function returns False.
-            db.Disconnect()
-            rs.Dispose()
             Data_Set = True
 
         Catch ex As Exception
@@ -346,6 +342,9 @@ Partial Public Class TALRORA13画
             ' continues with the focus setup.
             JMsgBox("Data_Set", ex.Message)
 
+        Finally
+            If Not rs Is Nothing Then rs.Dispose()
+            db.Disconnect()
         End Try
 
     End Function

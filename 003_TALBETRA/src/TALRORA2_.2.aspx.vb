@@ -163,15 +163,16 @@ Public Class TALRORA2画
                 Gamen_Set(rs)
             End If
 
-            'コネクションクローズ
-            cn.Disconnect()
-            rs.Dispose()
             rtn = True
 
         Catch ex As Exception
 
             JMsgBox("Data_Set", ex.Message)
 
+        Finally
+            If Not rs Is Nothing Then rs.Dispose()
+            'コネクションクローズ
+            cn.Disconnect()
         End Try
 
         Return rtn
