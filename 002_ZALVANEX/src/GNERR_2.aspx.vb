@@ -80,7 +80,6 @@ Public Class GNERR印2
             ' shown as an error.
             Response.[End]()
 
-            w_OdbcDbIf.Disconnect()
             w_DataSet.Dispose()
             w_ReportDataSource = Nothing
 
@@ -88,6 +87,7 @@ Public Class GNERR印2
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
         Finally
+            w_OdbcDbIf.Disconnect()
         End Try
 
     End Sub
