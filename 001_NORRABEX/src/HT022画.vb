@@ -156,7 +156,7 @@ Public MustInherit Class HT022画
         Dim dbOpen As Boolean = False
         Data_Update = False
         Dim dt As DateTime = DateTime.Now
-        gupdchk(0) = (dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond).Substring(0, 20)
+        gupdchk(0) = (dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond.ToString("000")).Substring(0, 20)
         Try
             db.Connect("kokuho", "kokuho", "kokuho", -1)
             dbOpen = True

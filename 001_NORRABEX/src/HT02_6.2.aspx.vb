@@ -231,10 +231,10 @@ Public Class HT02画6
 
         Dim T As DateTime = DateTime.Now
         ' New stamp for UPDCHK: 19 characters of "yyyy/MM/dd HH:mm:ss" followed by the millisecond
-        ' value without padding. For example, 15 s and 347 ms gives "…:15347", and the substring
-        ' keeps 20 characters, "…:153". Because only the first digit of the millisecond value
-        ' survives, 5 ms and 500 ms give the same stamp.
-        gupdchk(0) = T.ToString("yyyy/MM/dd HH:mm:ss") & T.Millisecond
+        ' value padded to 3 digits. For example, 15 s and 347 ms gives "…:15347", and the substring
+        ' keeps 20 characters, "…:153". The 20th character is the tenths of a second, so 5 ms and
+        ' 500 ms give different stamps ("0" and "5").
+        gupdchk(0) = T.ToString("yyyy/MM/dd HH:mm:ss") & T.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)              '更新用との比較ﾃﾞｰﾀ
 
         Try

@@ -203,11 +203,11 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
         Data_Update = False
         'データ更新チェック
         Dim dtNtime As DateTime = DateTime.Now
-        ' The token is the 19-character timestamp followed by the millisecond count, cut to 20
-        ' characters, so only the first digit of the milliseconds is kept. Millisecond 457 adds
-        ' "4" and millisecond 7 adds "7". The text is always at least 20 characters long, so
+        ' The token is the 19-character timestamp followed by the millisecond count padded to 3
+        ' digits, cut to 20 characters, so the tenths of a second are kept. Millisecond 457 adds
+        ' "4" and millisecond 7 adds "0". The text is always at least 20 characters long, so
         ' Substring cannot run short.
-        gupdchk(0) = dtNtime.ToString("yyyy/MM/dd HH:mm:ss") & dtNtime.Millisecond
+        gupdchk(0) = dtNtime.ToString("yyyy/MM/dd HH:mm:ss") & dtNtime.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

@@ -474,10 +474,10 @@ Partial Class JT022画61
         Dim dbOpen As Boolean = False
         Dim dt As DateTime = DateTime.Now
         ' The stamp taken here becomes the new check value for this save.
-        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond
+        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond.ToString("000")
 
-        ' The stamp is 19 characters of date and time followed by the unpadded millisecond count.
-        ' Cutting to 20 characters keeps only its first digit, so 7 ms and 457 ms give ":ss7" and
+        ' The stamp is 19 characters of date and time followed by the millisecond count, padded
+        ' to 3 digits. Cutting to 20 characters keeps the tenths, so 7 ms and 457 ms give ":ss0" and
         ' ":ss4". gupdchk(0) is assigned before any Sql_Update_Set_0x call, so those builders see
         ' the new value rather than the previous one.
         gupdchk(0) = gupdchk(0).Substring(0, 20)

@@ -237,11 +237,11 @@ Partial Public Class JT022画62
         Data_Update = False
 
         Dim UpdTime As DateTime = DateTime.Now
-        ' The formatted time is always 19 characters, and Millisecond is appended without zero
-        ' padding, so the result is never shorter than 20 and Substring cannot throw. Only the
-        ' first millisecond digit survives: 457 ms keeps "4", and 7 ms keeps "7". This
+        ' The formatted time is always 19 characters, and Millisecond is appended padded to 3
+        ' digits, so the result is never shorter than 20 and Substring cannot throw. The 20th
+        ' character is the tenths of a second: 457 ms keeps "4", and 7 ms keeps "0". This
         ' 20-character value is the new check value written to all five tables.
-        gupdchk(0) = UpdTime.ToString("yyyy/MM/dd HH:mm:ss") & UpdTime.Millisecond
+        gupdchk(0) = UpdTime.ToString("yyyy/MM/dd HH:mm:ss") & UpdTime.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

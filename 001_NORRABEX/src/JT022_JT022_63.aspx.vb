@@ -368,9 +368,9 @@ Partial Public Class JT022画63
         ' before the Try, so it changes even when the save later fails.
         Dim dtNow As DateTime = DateTime.Now
         ' The stamp is 20 characters: the 19-character date and time, then only the leading digit
-        ' of the millisecond count, since Millisecond is appended without padding. At 345 ms the
-        ' stamp ends in "3", and at 7 ms it ends in "7".
-        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond
+        ' of the millisecond count padded to 3 digits, which is the tenths of a second. At 345 ms the
+        ' stamp ends in "3", and at 7 ms it ends in "0".
+        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
         Try
 

@@ -219,12 +219,12 @@ Public Class JT02画6
 
         '更新日付用（ミリ秒まで合致で行う）
         Dim DT As DateTime = DateTime.Now
-        ' The stamp is "yyyy/MM/dd HH:mm:ss" (19 characters) plus the millisecond with no padding,
-        ' cut to 20 characters, so only the first millisecond digit stays. For example, 10:20:30
+        ' The stamp is "yyyy/MM/dd HH:mm:ss" (19 characters) plus the millisecond padded to 3 digits,
+        ' cut to 20 characters, so the 20th character is the tenths of a second. For example, 10:20:30
         ' and 457 ms gives "2024/05/01 10:20:30457", which becomes "2024/05/01 10:20:304"; 7 ms
-        ' and 700 ms both end in "7". The joined string always has at least 20 characters, so
+        ' ends in "0" and 700 ms in "7". The joined string always has at least 20 characters, so
         ' Substring cannot fail.
-        gupdchk(0) = DT.ToString("yyyy/MM/dd HH:mm:ss") & DT.Millisecond
+        gupdchk(0) = DT.ToString("yyyy/MM/dd HH:mm:ss") & DT.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
         Try
             cn.Connect("kokuho", "kokuho", "DB_PASSWORD", -1)

@@ -243,9 +243,9 @@ Public Class JT02画7
         '排他処理(1)
         Dim dt As DateTime = System.DateTime.Now
         ' The new stamp is the local time to the second (19 characters) followed by the
-        ' millisecond count, cut to 20 characters. Only the first millisecond digit stays, so 357
+        ' millisecond count padded to 3 digits, cut to 20 characters. Only the tenths digit stays, so 357
         ' ms keeps "3". Millisecond always prints at least one digit, so the cut never runs short.
-        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond
+        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try
