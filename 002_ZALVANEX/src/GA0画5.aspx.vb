@@ -173,7 +173,7 @@ Public Class GA0画5
     Private Function Data_Update() As Boolean
         Dim db As New OdbcDbIf
         Dim udate As DateTime = DateTime.Now
-        gupdchk(0) = (udate.ToString("yyyy/MM/dd HH:mm:ss") & udate.Millisecond).Substring(0, 20)
+        gupdchk(0) = (udate.ToString("yyyy/MM/dd HH:mm:ss") & udate.Millisecond.ToString("000")).Substring(0, 20)
         Dim prm As New List(Of Object) From {gupdchk(0)}
         Dim sql As String = "WITH u AS (UPDATE GETUA0 SET UPDCHK = ?"
         For Each n As Integer In 項目()

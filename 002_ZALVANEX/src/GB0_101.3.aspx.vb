@@ -515,9 +515,9 @@ Partial Public Class GB0画101
         Data_Update = False
 
 
-        ' "yyyy/MM/dd HH:mm:ss" is 19 characters and the milliseconds are appended without
-        ' padding, so cutting to 20 keeps only their first digit: 345 ms adds "3", 7 ms adds "7".
-        gupdchk(0) = DateNow.ToString("yyyy/MM/dd HH:mm:ss") & CStr(DateNow.Millisecond)
+        ' "yyyy/MM/dd HH:mm:ss" is 19 characters and the milliseconds are padded to 3 digits,
+        ' so cutting to 20 keeps only their first digit, the tenths: 345 ms adds "3", 7 ms adds "0".
+        gupdchk(0) = DateNow.ToString("yyyy/MM/dd HH:mm:ss") & DateNow.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
         Try
             dbsys.Connect("kokuho", "kokuho", "DB_PASSWORD_PLACEHOLDER", -1)

@@ -498,11 +498,11 @@ Partial Public Class GB0画111
         Dim rtn As Boolean = False
         Dim tran_flg As Boolean = False
         Dim dtnow As Date = Date.Now
-        ' "yyyy/MM/dd HH:mm:ss" is 19 characters. The millisecond is appended without padding, and
-        ' Substring keeps only its first digit. For example, 7 ms adds "7", 45 ms adds "4" and 123
+        ' "yyyy/MM/dd HH:mm:ss" is 19 characters. The millisecond is padded to 3 digits, and
+        ' Substring keeps only its first digit, the tenths. For example, 7 ms and 45 ms add "0" and 123
         ' ms adds "1". The new stamp is written to slot 0 before the update runs, so it has
         ' already changed even if the save later fails.
-        gupdchk(0) = dtnow.ToString("yyyy/MM/dd HH:mm:ss") & dtnow.Millisecond
+        gupdchk(0) = dtnow.ToString("yyyy/MM/dd HH:mm:ss") & dtnow.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

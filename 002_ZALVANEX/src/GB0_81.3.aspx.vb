@@ -515,10 +515,10 @@ Partial Public Class GB0画81
         ' instant.
         Dim localNow As DateTime = DateTime.Now
         ' The stamp is the 19-character "yyyy/MM/dd HH:mm:ss" text followed by the milliseconds,
-        ' which are not zero-padded, so the suffix is 1 to 3 digits. Cutting to 20 characters
-        ' keeps only the first digit of that suffix. For 789 ms it keeps "7", for 5 ms "5" and for
-        ' 50 ms "5". The length is always at least 20, so Substring cannot throw.
-        gupdchk(0) = localNow.ToString("yyyy/MM/dd HH:mm:ss") & localNow.Millisecond
+        ' which are zero-padded to 3 digits. Cutting to 20 characters keeps only the first digit
+        ' of that suffix, the tenths of a second. For 789 ms it keeps "7", for 5 ms "0" and for
+        ' 50 ms "0". The length is always at least 20, so Substring cannot throw.
+        gupdchk(0) = localNow.ToString("yyyy/MM/dd HH:mm:ss") & localNow.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

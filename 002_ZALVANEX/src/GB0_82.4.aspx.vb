@@ -488,10 +488,10 @@ Partial Public Class GB0画82
         Dim udate As DateTime = DateTime.Now
         ' The new stamp goes into gupdchk(0) before the update statements are built at 487 and
         ' 492. gupdchk(1) and gupdchk(2) keep the previous stamps until the commit succeeds.
-        gupdchk(0) = udate.ToString("yyyy/MM/dd HH:mm:ss") & udate.Millisecond
-        ' The stamp is "yyyy/MM/dd HH:mm:ss" (19 characters) followed by the unpadded
-        ' milliseconds, so cutting to 20 keeps only the first millisecond digit: 7 ms and 700 ms
-        ' both end in "7", and 345 ms ends in "3". Milliseconds always add at least one digit, so
+        gupdchk(0) = udate.ToString("yyyy/MM/dd HH:mm:ss") & udate.Millisecond.ToString("000")
+        ' The stamp is "yyyy/MM/dd HH:mm:ss" (19 characters) followed by the milliseconds padded
+        ' to 3 digits, so cutting to 20 keeps the tenths of a second: 7 ms ends in "0", 700 ms
+        ' in "7", and 345 ms ends in "3". Milliseconds always add three digits, so
         ' Substring(0, 20) cannot run short.
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 

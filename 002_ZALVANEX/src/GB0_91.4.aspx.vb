@@ -582,11 +582,11 @@ Partial Public Class GB0画91
         Dim tm As DateTime = DateTime.Now
         ' The new stamp goes into slot 0 before any SQL is built. Slots 1 and 2 keep the values
         ' restored from the session until the commit below succeeds.
-        gupdchk(0) = tm.ToString("yyyy/MM/dd HH:mm:ss") & tm.Millisecond
-        ' The stamp is "yyyy/MM/dd HH:mm:ss" (19 characters) followed by the millisecond without
-        ' zero padding, then cut to 20 characters, so only the millisecond's first digit survives:
-        ' 7 ms and 750 ms both end in "7", 45 ms ends in "4". The cut never fails because at least
-        ' one digit is always appended.
+        gupdchk(0) = tm.ToString("yyyy/MM/dd HH:mm:ss") & tm.Millisecond.ToString("000")
+        ' The stamp is "yyyy/MM/dd HH:mm:ss" (19 characters) followed by the millisecond with
+        ' zero padding to 3 digits, then cut to 20 characters, so the tenths digit survives:
+        ' 7 ms and 45 ms end in "0", 750 ms ends in "7". The cut never fails because three
+        ' digits are always appended.
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Data_Update = False

@@ -446,7 +446,7 @@ Partial Public Class GB0画92
 
         Data_Update = False
         Dim dtNow As DateTime = DateTime.Now
-        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond
+        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
         Try
             dbcls.Connect("kokuho", "kokuho", "kokuho", -1)

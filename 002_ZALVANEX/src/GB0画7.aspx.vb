@@ -194,7 +194,7 @@ Public Class GB0画7
     Private Function Data_Update() As Boolean
         Dim db As New OdbcDbIf
         Dim udate As DateTime = DateTime.Now
-        gupdchk(0) = (udate.ToString("yyyy/MM/dd HH:mm:ss") & udate.Millisecond).Substring(0, 20)
+        gupdchk(0) = (udate.ToString("yyyy/MM/dd HH:mm:ss") & udate.Millisecond.ToString("000")).Substring(0, 20)
         Dim trans As Boolean = False
         Try
             db.Connect("kokuho", "kokuho", "kokuho", -1)

@@ -312,7 +312,7 @@ Partial Public Class GC0画53
         Dim Trans As Boolean = False
         Dim Success As Boolean = False
         Dim transdt As Date = Date.Now
-        gupdchk(0) = transdt.ToString("yyyy/MM/dd HH:mm:ss") & transdt.Millisecond
+        gupdchk(0) = transdt.ToString("yyyy/MM/dd HH:mm:ss") & transdt.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
         Try
             odbcDB.Connect("kokuho", "kokuho", "kokuho", -1)

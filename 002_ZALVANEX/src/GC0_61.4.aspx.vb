@@ -594,11 +594,11 @@ Partial Public Class GC0画61
         '追加・更新用チェック
         Dim transdt As Date = Date.Now
 
-        ' The stamp is "yyyy/MM/dd HH:mm:ss" (19 characters) followed by Millisecond, which is not
-        ' zero-padded, so cutting to 20 characters keeps only its first digit. For example, 457 ms
-        ' and 45 ms both add "4". Millisecond always yields at least one digit, so Substring(0,
+        ' The stamp is "yyyy/MM/dd HH:mm:ss" (19 characters) followed by Millisecond, which is
+        ' zero-padded to 3 digits, so cutting to 20 characters keeps the tenths. For example, 457 ms
+        ' adds "4" and 45 ms adds "0". Millisecond always yields three digits, so Substring(0,
         ' 20) cannot run past the end.
-        gupdchk(0) = transdt.ToString("yyyy/MM/dd HH:mm:ss") & transdt.Millisecond
+        gupdchk(0) = transdt.ToString("yyyy/MM/dd HH:mm:ss") & transdt.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         ' gupdchk(0) is already overwritten before the connection opens, even if the save then

@@ -412,10 +412,10 @@ Partial Public Class GE0画5
         Dim dt As DateTime
 
         dt = DateTime.Now
-        ' "yyyy/MM/dd HH:mm:ss" is 19 characters. The unpadded milliseconds are appended and then
-        ' cut to 20 characters, so only the first millisecond digit is kept. For example, 45 ms
-        ' ends in "4", and both 7 ms and 700 ms end in "7".
-        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond
+        ' "yyyy/MM/dd HH:mm:ss" is 19 characters. The milliseconds are padded to 3 digits and then
+        ' cut to 20 characters, so only the tenths digit is kept. For example, 45 ms and 7 ms
+        ' end in "0", and 700 ms ends in "7".
+        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

@@ -411,9 +411,9 @@ Partial Public Class HT012画51
 
         ' The stamp is built before the transaction starts. "yyyy/MM/dd HH:mm:ss" gives 19
         ' characters, and the millisecond adds at least one digit, so Substring(0, 20) always has
-        ' enough text. It keeps only the first digit of the millisecond: 5 and 512 both end the
-        ' stamp in "5".
-        gupdchk(0) = nowDate.ToString("yyyy/MM/dd HH:mm:ss") & nowDate.Millisecond
+        ' enough text. It keeps the first digit of the millisecond padded to 3 digits (the tenths):
+        ' 5 ends the stamp in "0" and 512 in "5".
+        gupdchk(0) = nowDate.ToString("yyyy/MM/dd HH:mm:ss") & nowDate.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

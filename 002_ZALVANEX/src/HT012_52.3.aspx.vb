@@ -283,10 +283,10 @@ Partial Public Class HT012画52
         Dim dt = System.DateTime.Now
         ' The method writes slots 0 to 5, so gupdchk must hold at least six elements before a
         ' save.
-        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond
-        ' The stamp "yyyy/MM/dd HH:mm:ss" is 19 characters and the millisecond is appended without
-        ' padding, so the cut to 20 keeps only its first digit. Millisecond 123 gives 22
-        ' characters cut back to 20, ending in "1"; millisecond 7 ends in "7".
+        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond.ToString("000")
+        ' The stamp "yyyy/MM/dd HH:mm:ss" is 19 characters and the millisecond is padded to 3
+        ' digits, so the cut to 20 keeps only its first digit, the tenths. Millisecond 123 gives 22
+        ' characters cut back to 20, ending in "1"; millisecond 7 ends in "0".
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

@@ -320,11 +320,11 @@ Partial Public Class HT012画53
 
         '更新チェック用時刻セット
         Dim dtNow As DateTime = DateTime.Now
-        ' The stamp is "yyyy/MM/dd HH:mm:ss" (19 characters) plus the millisecond with no padding,
+        ' The stamp is "yyyy/MM/dd HH:mm:ss" (19 characters) plus the millisecond padded to 3 digits,
         ' cut to 20 characters. Only the leading digit of the millisecond survives. For 789 ms the
-        ' 20th character is "7", but for 45 ms it is "4" and not the tenth. The stamp is always at
+        ' 20th character is "7", and for 45 ms it is "0", the tenth. The stamp is always at
         ' least 20 characters long, so the Substring call cannot throw.
-        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond
+        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
         Try
             odb.Connect("kokuho", "kokuho", "kokuho", -1)

@@ -262,11 +262,11 @@ Partial Public Class HT01画8
         '更新チェック用　更新時間取得
         '------------------------------
         Dim dt As DateTime = DateTime.Now
-        ' The stamp is "yyyy/MM/dd HH:mm:ss" (19 characters) followed by the millisecond with no
-        ' padding. Substring(0, 20) keeps only its first digit, so 123 ms gives ":451" after 45 s
-        ' and 7 ms gives ":457". The millisecond always has at least one digit, so the length is
+        ' The stamp is "yyyy/MM/dd HH:mm:ss" (19 characters) followed by the millisecond padded to
+        ' 3 digits. Substring(0, 20) keeps only its first digit, so 123 ms gives ":451" after 45 s
+        ' and 7 ms gives ":450". The millisecond always has three digits, so the length is
         ' never under 20.
-        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & CStr(dt.Millisecond)
+        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

@@ -261,10 +261,10 @@ Public Class 月報メモ
         Dim dtNow As DateTime = DateTime.Now
 
         '更新用パラメータ
-        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond
-        ' "yyyy/MM/dd HH:mm:ss" is 19 characters, and milliseconds are appended without zero
-        ' padding. Cutting to 20 keeps only the first millisecond digit, so 7 ms and 700 ms both
-        ' give "7". At least one digit is always present, so the Substring cannot fail.
+        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond.ToString("000")
+        ' "yyyy/MM/dd HH:mm:ss" is 19 characters, and milliseconds are appended padded to 3
+        ' digits. Cutting to 20 keeps the tenths of a second, so 7 ms gives "0" and 700 ms
+        ' gives "7". Three digits are always present, so the Substring cannot fail.
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

@@ -280,10 +280,10 @@ Public Class HT01画9
         'セッションの更新を取得
         Dim nowTime As Date = Date.Now
         ' The new update-check key is a 19-character timestamp with the millisecond count
-        ' appended, then cut back to 20 characters. Only the first millisecond digit survives, so
-        ' milliseconds 7, 70 and 789 all add "7". Two saves within the same tenth of a second
+        ' appended as 3 digits, then cut back to 20 characters. Only the tenths digit survives, so
+        ' milliseconds 7 and 70 add "0" and 789 adds "7". Two saves within the same tenth of a second
         ' therefore produce the same key.
-        gupdchk(0) = nowTime.ToString("yyyy/MM/dd HH:mm:ss") & nowTime.Millisecond
+        gupdchk(0) = nowTime.ToString("yyyy/MM/dd HH:mm:ss") & nowTime.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Data_Update = False
