@@ -412,10 +412,10 @@ Partial Public Class J07011画
         Dim blnResult As Boolean = False
         Dim NOW As DateTime = DateTime.Now
 
-        gupdchk(0) = NOW.ToString("yyyy/MM/dd HH:mm:ss") & CStr(NOW.Millisecond)
-        ' "yyyy/MM/dd HH:mm:ss" is 19 characters and the millisecond count adds one to three
-        ' digits, so cutting to 20 keeps only the leading digit of that count: 7 ms gives
-        ' "...:ss7" and 123 ms gives "...:ss1". The string is never shorter than 20, so Substring
+        gupdchk(0) = NOW.ToString("yyyy/MM/dd HH:mm:ss") & NOW.Millisecond.ToString("000")
+        ' "yyyy/MM/dd HH:mm:ss" is 19 characters and the millisecond count is padded to three
+        ' digits, so cutting to 20 keeps only the leading digit of that count, the tenths: 7 ms gives
+        ' "...:ss0" and 123 ms gives "...:ss1". The string is never shorter than 20, so Substring
         ' cannot throw.
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
@@ -466,7 +466,7 @@ Partial Public Class J07011画
         Dim msgHd As String = System.Reflection.MethodBase.GetCurrentMethod().Name
         Dim NOW As DateTime = DateTime.Now
 
-        gupdchk(0) = NOW.ToString("yyyy/MM/dd HH:mm:ss") & CStr(NOW.Millisecond)
+        gupdchk(0) = NOW.ToString("yyyy/MM/dd HH:mm:ss") & NOW.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

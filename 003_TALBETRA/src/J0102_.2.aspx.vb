@@ -286,11 +286,11 @@ Public Class J0102画
 
         Dim mTime As System.DateTime = System.DateTime.Now
 
-        ' A "yyyy/MM/dd HH:mm:ss" stamp is 19 characters. The millisecond is appended without
-        ' padding and the result is cut to 20, so only its first digit is kept: 457 ms gives "4",
-        ' and both 7 ms and 700 ms give "7". Millisecond always adds at least one digit, so
+        ' A "yyyy/MM/dd HH:mm:ss" stamp is 19 characters. The millisecond is padded to 3
+        ' digits and the result is cut to 20, so only its first digit is kept: 457 ms gives "4",
+        ' 7 ms gives "0" and 700 ms gives "7". Millisecond always adds at least one digit, so
         ' Substring(0, 20) never runs short.
-        gupdchk(0) = mTime.ToString("yyyy/MM/dd HH:mm:ss") & mTime.Millisecond
+        gupdchk(0) = mTime.ToString("yyyy/MM/dd HH:mm:ss") & mTime.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try
@@ -345,7 +345,7 @@ Public Class J0102画
         Dim strFUNNAME As String = System.Reflection.MethodBase.GetCurrentMethod().Name
         Dim mTime As System.DateTime = System.DateTime.Now
 
-        gupdchk(0) = mTime.ToString("yyyy/MM/dd HH:mm:ss") & mTime.Millisecond
+        gupdchk(0) = mTime.ToString("yyyy/MM/dd HH:mm:ss") & mTime.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

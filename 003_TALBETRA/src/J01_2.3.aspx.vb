@@ -305,11 +305,11 @@ Partial Public Class J01画2
         Data_Update = False
 
         Dim dtNow As DateTime = DateTime.Now
-        ' The stamp is 19 characters of date and time followed by the milliseconds without
-        ' padding, cut to 20 characters, so only the first digit of the milliseconds stays: 123 ms
-        ' and 1 ms both keep "1". Milliseconds always give at least one digit, so Substring(0, 20)
+        ' The stamp is 19 characters of date and time followed by the milliseconds padded to
+        ' 3 digits, cut to 20 characters, so only the first digit of the milliseconds stays: 123 ms
+        ' keeps "1" and 1 ms keeps "0". Milliseconds always give at least one digit, so Substring(0, 20)
         ' cannot run short.
-        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond
+        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try
@@ -361,7 +361,7 @@ Partial Public Class J01画2
         Data_Update = False
 
         Dim dtNow As DateTime = DateTime.Now
-        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond
+        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

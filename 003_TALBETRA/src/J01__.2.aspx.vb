@@ -250,10 +250,10 @@ Public Class J01公画
         Dim ﾒｿｯﾄﾞ As String = System.Reflection.MethodBase.GetCurrentMethod().Name
 
         Dim setTime As DateTime = DateTime.Now
-        ' The token is the 19-character timestamp plus the first digit of the milliseconds. For
-        ' example, 7 ms and 734 ms both add "7". The millisecond part always has at least one
+        ' The token is the 19-character timestamp plus the first digit of the padded milliseconds. For
+        ' example, 7 ms adds "0" and 734 ms adds "7". The millisecond part always has at least one
         ' digit, so Substring(0, 20) cannot run short.
-        gupdchk(0) = setTime.ToString("yyyy/MM/dd HH:mm:ss") & setTime.Millisecond
+        gupdchk(0) = setTime.ToString("yyyy/MM/dd HH:mm:ss") & setTime.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

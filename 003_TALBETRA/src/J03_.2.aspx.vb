@@ -297,11 +297,11 @@ Partial Public Class J03画
 
         '//新しい更新チェックキー
         Dim now As DateTime = DateTime.Now
-        ' The key is the time to the second plus the unpadded millisecond count, cut to 20
-        ' characters. Only the first millisecond digit survives: 7 ms gives "...:ss7", and 45 ms
-        ' and 450 ms both give "...:ss4". The text before the cut is always at least 20
+        ' The key is the time to the second plus the millisecond count padded to 3 digits, cut to 20
+        ' characters. Only the tenths digit survives: 7 ms and 45 ms give "...:ss0", and
+        ' 450 ms gives "...:ss4". The text before the cut is always at least 20
         ' characters, so Substring never runs short.
-        gupdchk(0) = now.ToString("yyyy/MM/dd HH:mm:ss") & now.Millisecond
+        gupdchk(0) = now.ToString("yyyy/MM/dd HH:mm:ss") & now.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
         Try
             cdb.Connect("kokuho", "kokuho", "kokuho", -1)
@@ -357,7 +357,7 @@ Partial Public Class J03画
         Dim now As DateTime = DateTime.Now
         ' Built the same way as in the parameterless Data_Update; the 20-character cut keeps one
         ' millisecond digit.
-        gupdchk(0) = now.ToString("yyyy/MM/dd HH:mm:ss") & now.Millisecond
+        gupdchk(0) = now.ToString("yyyy/MM/dd HH:mm:ss") & now.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
         Try
             sql = Sql_Update_Set_01()

@@ -503,9 +503,9 @@ Partial Public Class J04画
         Dim dtNow As Date = Date.Now
 
         '----更新チェック用
-        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond      '更新チェック用キー
-        ' "yyyy/MM/dd HH:mm:ss" is 19 characters and Millisecond is appended without padding, so
-        ' cutting to 20 keeps one digit of it. For example, 7 ms gives "...:ss7", while 123 ms and
+        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond.ToString("000")      '更新チェック用キー
+        ' "yyyy/MM/dd HH:mm:ss" is 19 characters and Millisecond is padded to 3 digits, so
+        ' cutting to 20 keeps its first digit. For example, 7 ms gives "...:ss0", while 123 ms and
         ' 150 ms both give "...:ss1". Millisecond always adds at least one digit, so the string is
         ' never shorter than 20.
         gupdchk(0) = gupdchk(0).Substring(0, 20)

@@ -26,11 +26,11 @@ Partial Public Class J04画
 
         '更新チェック用変数設定
         Dim NOWTIME As Date = Date.Now
-        ' The "yyyy/MM/dd HH:mm:ss" part is 19 characters, and the millisecond is appended without
-        ' padding, so the text is always at least 20 long.
-        gupdchk(0) = NOWTIME.ToString("yyyy/MM/dd HH:mm:ss") & NOWTIME.Millisecond
-        ' Keeps the 19-character time plus the first digit of the millisecond. A millisecond of 7
-        ' leaves "7" and one of 457 leaves "4", so two saves in the same second can produce the
+        ' The "yyyy/MM/dd HH:mm:ss" part is 19 characters, and the millisecond is appended padded
+        ' to 3 digits, so the text is always at least 20 long.
+        gupdchk(0) = NOWTIME.ToString("yyyy/MM/dd HH:mm:ss") & NOWTIME.Millisecond.ToString("000")
+        ' Keeps the 19-character time plus the first digit of the padded millisecond. A millisecond of 7
+        ' leaves "0" and one of 457 leaves "4", so two saves in the same tenth of a second can produce the
         ' same stamp.
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 

@@ -270,9 +270,9 @@ Partial Public Class J0501H画
 
         Dim DT As DateTime = Date.Now
         ' The stamp is "yyyy/MM/dd HH:mm:ss" (19 characters) followed by the millisecond, which is
-        ' not zero-padded. The cut to 20 keeps only its first digit, so 5 ms and 523 ms both end
+        ' zero-padded to 3 digits. The cut to 20 keeps only its first digit, so 5 ms ends in "0" and 523 ms
         ' in "5". The result is always at least 20 characters long, so Substring cannot throw.
-        gupdchk(0) = DT.ToString("yyyy/MM/dd HH:mm:ss") & DT.Millisecond
+        gupdchk(0) = DT.ToString("yyyy/MM/dd HH:mm:ss") & DT.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try
@@ -318,7 +318,7 @@ Partial Public Class J0501H画
         ' This overload opens no transaction and does not commit; the caller owns the connection
         ' and decides whether to commit or roll back. The new stamp is built before the check, as
         ' in the other overload.
-        gupdchk(0) = DT.ToString("yyyy/MM/dd HH:mm:ss") & DT.Millisecond
+        gupdchk(0) = DT.ToString("yyyy/MM/dd HH:mm:ss") & DT.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

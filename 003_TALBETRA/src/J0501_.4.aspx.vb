@@ -330,9 +330,9 @@ Partial Public Class J0501画
 
         '更新チェック用項目作成
         Dim dnow As DateTime = DateTime.Now
-        gupdchk(0) = dnow.ToString("yyyy/MM/dd HH:mm:ss") & dnow.Millisecond
+        gupdchk(0) = dnow.ToString("yyyy/MM/dd HH:mm:ss") & dnow.Millisecond.ToString("000")
         ' Keeps 20 characters: the 19-character "yyyy/MM/dd HH:mm:ss" stamp plus only the first
-        ' digit of the unpadded millisecond. For example, 457 ms adds "4" and 7 ms adds "7". The
+        ' digit of the millisecond padded to 3 digits. For example, 457 ms adds "4" and 7 ms adds "0". The
         ' millisecond always gives at least one digit, so the cut never runs past the end of the
         ' string.
         gupdchk(0) = gupdchk(0).Substring(0, 20)
@@ -391,9 +391,9 @@ Partial Public Class J0501画
 
         '更新チェック用項目作成
         Dim dnow As DateTime = DateTime.Now
-        gupdchk(0) = dnow.ToString("yyyy/MM/dd HH:mm:ss") & dnow.Millisecond
+        gupdchk(0) = dnow.ToString("yyyy/MM/dd HH:mm:ss") & dnow.Millisecond.ToString("000")
         ' As in the other Data_Update, the stamp is cut to 20 characters: the seconds plus the
-        ' first digit of the millisecond.
+        ' first digit of the millisecond padded to 3 digits.
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

@@ -240,9 +240,9 @@ Public Class J0502H画
         ' The new lock stamp is the time to the second plus the millisecond digits. The
         ' 19-character "yyyy/MM/dd HH:mm:ss" part is always followed by at least one digit, so the
         ' cut to 20 characters never fails.
-        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond
-        ' Only the first millisecond digit survives. A Millisecond of 457 gives 22 characters and
-        ' the cut keeps the "4"; a Millisecond of 7 gives exactly 20 characters.
+        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond.ToString("000")
+        ' Only the tenths digit survives. A Millisecond of 457 gives 22 characters and
+        ' the cut keeps the "4"; a Millisecond of 7 also gives 22 characters and keeps the "0".
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try
@@ -288,8 +288,8 @@ Public Class J0502H画
         'データ更新権チェック用の時刻セット
         Dim dt As DateTime = DateTime.Now
         ' Same stamp rule as the other overload: 19 characters of date and time plus the first
-        ' millisecond digit.
-        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond
+        ' digit of the millisecond padded to 3 digits.
+        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

@@ -250,7 +250,7 @@ Public Class J0502画
         Dim rtn As Boolean = False
         Dim TIM As DateTime = DateTime.Now
         '
-        gupdchk(0) = TIM.ToString("yyyy/MM/dd HH:mm:ss") & TIM.Millisecond
+        gupdchk(0) = TIM.ToString("yyyy/MM/dd HH:mm:ss") & TIM.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
         '
         Try
@@ -298,7 +298,7 @@ Public Class J0502画
         Dim strMethodName As String = System.Reflection.MethodInfo.GetCurrentMethod.Name
         Dim TIM As DateTime = DateTime.Now
         '
-        gupdchk(0) = TIM.ToString("yyyy/MM/dd HH:mm:ss") & TIM.Millisecond
+        gupdchk(0) = TIM.ToString("yyyy/MM/dd HH:mm:ss") & TIM.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
         '
         Try

@@ -292,10 +292,10 @@ Partial Public Class J05H画
         Dim flag As Boolean = False
         Dim tran_flg As Boolean = False
         Dim updchk As Date = DateTime.Now
-        ' The stamp is "yyyy/MM/dd HH:mm:ss" (19 characters) followed by the unpadded millisecond
-        ' count, cut to 20 characters. Only the first millisecond digit survives, so 789 ms and 7
-        ' ms both give "7", and 45 ms gives "4".
-        gupdchk(0) = updchk.ToString("yyyy/MM/dd HH:mm:ss") & updchk.Millisecond
+        ' The stamp is "yyyy/MM/dd HH:mm:ss" (19 characters) followed by the millisecond
+        ' count padded to 3 digits, cut to 20 characters. Only the tenths digit survives, so 789 ms
+        ' gives "7", and 7 ms and 45 ms both give "0".
+        gupdchk(0) = updchk.ToString("yyyy/MM/dd HH:mm:ss") & updchk.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try
@@ -346,7 +346,7 @@ Partial Public Class J05H画
         Dim cumName As String = System.Reflection.MethodBase.GetCurrentMethod().Name
 
         Dim updchk As Date = DateTime.Now
-        gupdchk(0) = updchk.ToString("yyyy/MM/dd HH:mm:ss") & updchk.Millisecond
+        gupdchk(0) = updchk.ToString("yyyy/MM/dd HH:mm:ss") & updchk.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

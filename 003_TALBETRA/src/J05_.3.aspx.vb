@@ -327,11 +327,11 @@ Partial Public Class J05画
         Dim bln As Boolean = False
         Dim dtNow As DateTime = DateTime.Now
 
-        ' The token is the 19-character "yyyy/MM/dd HH:mm:ss" text plus the unpadded millisecond,
-        ' cut to 20 characters, so only the first millisecond digit is kept: 7 ms and 700 ms both
-        ' add "7", and 45 ms adds "4". The text is always at least 20 characters long, so
+        ' The token is the 19-character "yyyy/MM/dd HH:mm:ss" text plus the millisecond padded to 3 digits,
+        ' cut to 20 characters, so only the tenths digit is kept: 7 ms and 45 ms both
+        ' add "0", and 700 ms adds "7". The text is always at least 20 characters long, so
         ' Substring cannot fail.
-        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & CStr(dtNow.Millisecond)
+        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try
@@ -389,8 +389,8 @@ Partial Public Class J05画
         Dim dtNow As DateTime = DateTime.Now
 
         ' Same 20-character token as in the other Data_Update: seconds plus the first digit of the
-        ' unpadded millisecond.
-        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & CStr(dtNow.Millisecond)
+        ' millisecond padded to 3 digits.
+        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

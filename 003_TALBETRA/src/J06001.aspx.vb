@@ -121,11 +121,11 @@ Partial Public Class J06001画
         'HJTBL.更新チェック（３カ所）にセット
         oDate = System.DateTime.Now
         ' The stamp is the time down to the second, 19 characters, followed by the millisecond
-        ' count with no zero padding. It is written to the row so that another user's later save
+        ' count padded to 3 digits. It is written to the row so that another user's later save
         ' can tell the record was changed.
-        gupdchk(0) = oDate.ToString("yyyy/MM/dd HH:mm:ss") & oDate.Millisecond
-        ' The cut keeps only the first digit of the millisecond count. For example, 57 ms and 500
-        ' ms both end in "5", and 7 ms ends in "7". The string always has at least 20 characters,
+        gupdchk(0) = oDate.ToString("yyyy/MM/dd HH:mm:ss") & oDate.Millisecond.ToString("000")
+        ' The cut keeps only the first digit of the padded count. For example, 57 ms and 7 ms both
+        ' end in "0", and 500 ms ends in "5". The string always has at least 20 characters,
         ' so this cut cannot fail.
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
@@ -198,8 +198,8 @@ Partial Public Class J06001画
 
         'HJTBL.更新チェック（３カ所）にセット
         oDate = System.DateTime.Now
-        ' Same 20-character stamp as above. For example, 57 ms keeps only "5".
-        gupdchk(0) = oDate.ToString("yyyy/MM/dd HH:mm:ss") & oDate.Millisecond
+        ' Same 20-character stamp as above. For example, 57 ms keeps "0".
+        gupdchk(0) = oDate.ToString("yyyy/MM/dd HH:mm:ss") & oDate.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
         Dim PrcNm As String = MethodBase.GetCurrentMethod.Name
 

@@ -84,12 +84,12 @@ Partial Public Class J06001Z画
         Data_Update = False
         Dim mn1 As String = System.Reflection.MethodBase.GetCurrentMethod.Name
         Dim dtn As Date = Date.Now
-        ' The stamp "yyyy/MM/dd HH:mm:ss" is always 19 characters, and the millisecond adds 1 to 3
-        ' digits, so the string is 20 to 22 characters and Substring(0, 20) cannot throw. For
+        ' The stamp "yyyy/MM/dd HH:mm:ss" is always 19 characters, and the millisecond adds 3
+        ' padded digits, so the string is 22 characters and Substring(0, 20) cannot throw. For
         ' example, millisecond 457 gives 22 characters and the cut keeps only the "4". Millisecond
-        ' 7 gives exactly 20 characters and keeps the "7". The new stamp is set here, before the
+        ' 7 also gives 22 characters and keeps the "0". The new stamp is set here, before the
         ' update statement below is built.
-        gupdchk(0) = dtn.ToString("yyyy/MM/dd HH:mm:ss") & dtn.Millisecond
+        gupdchk(0) = dtn.ToString("yyyy/MM/dd HH:mm:ss") & dtn.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         'ヘッダー項目取得

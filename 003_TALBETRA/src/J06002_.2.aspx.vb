@@ -470,10 +470,10 @@ Partial Public Class J06002画
         Dim dtNow As DateTime = DateTime.Now
 
         ' The new check stamp is 19 characters of "yyyy/MM/dd HH:mm:ss" plus the millisecond with
-        ' no padding. Cutting to 20 keeps only its first digit: millisecond 457 ends the stamp in
-        ' "4", and 7 ends it in "7". The length is always at least 20, so Substring cannot fail.
+        ' zero padding to 3 digits. Cutting to 20 keeps its first digit: millisecond 457 ends the
+        ' stamp in "4", and 7 ends it in "0". The length is always at least 20, so Substring cannot fail.
         ' gupdchk must already hold at least three elements from Session("UpdChk").
-        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond
+        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
         Try
 
@@ -540,8 +540,8 @@ Partial Public Class J06002画
         Dim dtNow As DateTime = DateTime.Now
 
         ' The stamp is built the same way as in the overload without arguments: 19 characters plus
-        ' the first digit of the millisecond.
-        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond
+        ' the first digit of the millisecond padded to 3 digits.
+        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
         Try
             'Update処理

@@ -582,10 +582,10 @@ Partial Public Class J06003画
         Dim blnCon As Boolean = False
         Dim dt As Date = Date.Now
 
-        ' The date and time take 19 characters and the millisecond adds 1 to 3 unpadded digits, so
+        ' The date and time take 19 characters and the millisecond adds 3 zero-padded digits, so
         ' the string always reaches the 20 characters that Substring needs.
-        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond
-        ' Cutting at 20 keeps only the first millisecond digit, so 789 ms and 7 ms both end in 7.
+        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond.ToString("000")
+        ' Cutting at 20 keeps only the first millisecond digit, so 789 ms ends in 7 and 7 ms in 0.
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try
@@ -647,7 +647,7 @@ Partial Public Class J06003画
         Dim dt As Date = Date.Now
 
         ' Same 20-character stamp as the overload above.
-        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond
+        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

@@ -64,10 +64,10 @@ Partial Public Class J06004画
 
         ''更新時チェック用
         Dim dtNow As DateTime = DateTime.Now
-        ' The 19-character stamp plus an unpadded millisecond is cut to 20 characters, so only the
-        ' first digit of the millisecond is kept. For example, 7 ms keeps "7" and 123 ms keeps
+        ' The 19-character stamp plus the millisecond padded to 3 digits is cut to 20 characters, so only the
+        ' first digit of the millisecond is kept. For example, 7 ms keeps "0" and 123 ms keeps
         ' "1". The string is always at least 20 characters, so Substring cannot fail.
-        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond
+        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try
@@ -131,7 +131,7 @@ Partial Public Class J06004画
         Dim dtNow As DateTime = DateTime.Now
         ' The stamp is built the same way as in the parameterless overload, cut to 20 characters.
         ' The two must stay identical so stamps compare consistently.
-        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond
+        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

@@ -566,11 +566,11 @@ Partial Public Class J06005画
 
         Dim nowtime As DateTime = DateTime.Now
 
-        ' The stamp is the 19-character date and time plus the millisecond with no zero padding,
+        ' The stamp is the 19-character date and time plus the millisecond padded to 3 digits,
         ' and Substring(0, 20) keeps only the first digit of that millisecond. For example, 457 ms
-        ' keeps "4" and 7 ms keeps "7". The string is always at least 20 characters, so the cut
+        ' keeps "4" and 7 ms keeps "0". The string is always at least 20 characters, so the cut
         ' cannot throw.
-        gupdchk(0) = nowtime.ToString("yyyy/MM/dd HH:mm:ss") & nowtime.Millisecond
+        gupdchk(0) = nowtime.ToString("yyyy/MM/dd HH:mm:ss") & nowtime.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try
@@ -620,7 +620,7 @@ Partial Public Class J06005画
 
         Dim nowtime As DateTime = DateTime.Now
 
-        gupdchk(0) = nowtime.ToString("yyyy/MM/dd HH:mm:ss") & nowtime.Millisecond
+        gupdchk(0) = nowtime.ToString("yyyy/MM/dd HH:mm:ss") & nowtime.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

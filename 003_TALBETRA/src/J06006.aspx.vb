@@ -694,11 +694,11 @@ Partial Public Class J06006画
         Data_Update = False
 
         NowDate = DateTime.Now
-        ' The stamp is "yyyy/MM/dd HH:mm:ss" (19 characters) plus the millisecond with no padding.
-        ' It always has 20 to 22 characters, so the Substring below never fails.
-        gupdchk(0) = NowDate.ToString("yyyy/MM/dd HH:mm:ss") & NowDate.Millisecond
-        ' Only the first digit of the unpadded millisecond survives the cut. 345 ms keeps "3" and
-        ' 7 ms keeps "7", so within one second the 20th character does not follow time order.
+        ' The stamp is "yyyy/MM/dd HH:mm:ss" (19 characters) plus the millisecond padded to 3 digits.
+        ' It always has 22 characters, so the Substring below never fails.
+        gupdchk(0) = NowDate.ToString("yyyy/MM/dd HH:mm:ss") & NowDate.Millisecond.ToString("000")
+        ' Only the first digit of the padded millisecond survives the cut. 345 ms keeps "3" and
+        ' 7 ms keeps "0", so within one second the 20th character follows time order.
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try
@@ -808,7 +808,7 @@ Partial Public Class J06006画
         ' This builds the same 20-character stamp as the other Data_Update, with the same
         ' millisecond cut.
         NowDate = DateTime.Now
-        gupdchk(0) = NowDate.ToString("yyyy/MM/dd HH:mm:ss") & NowDate.Millisecond
+        gupdchk(0) = NowDate.ToString("yyyy/MM/dd HH:mm:ss") & NowDate.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         ' This overload never connects, begins or commits. db and its transaction belong to the

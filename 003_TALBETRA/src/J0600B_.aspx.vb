@@ -254,10 +254,10 @@ Public Class J0600B画
 
         Dim NOWDAY As DateTime = DateTime.Now
 
-        ' "yyyy/MM/dd HH:mm:ss" is 19 characters, and the millisecond integer is appended with no
-        ' padding.
-        gupdchk(0) = NOWDAY.ToString("yyyy/MM/dd HH:mm:ss") & NOWDAY.Millisecond
-        ' Keeps one millisecond digit. 345 ms adds "3", and 7 ms and 700 ms both add "7".
+        ' "yyyy/MM/dd HH:mm:ss" is 19 characters, and the millisecond integer is appended padded
+        ' to 3 digits.
+        gupdchk(0) = NOWDAY.ToString("yyyy/MM/dd HH:mm:ss") & NOWDAY.Millisecond.ToString("000")
+        ' Keeps one millisecond digit, the tenths. 345 ms adds "3", 7 ms adds "0" and 700 ms adds "7".
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

@@ -328,10 +328,10 @@ Public Class J06011Z画
         Dim ret As Boolean = False
         Dim dtNow As System.DateTime = System.DateTime.Now
 
-        ' The token is the current time plus the first digit of the millisecond count, cut to 20
+        ' The token is the current time plus the millisecond count padded to 3 digits, cut to 20
         ' characters. For example, 2024/04/01 09:15:30 with 456 ms gives "2024/04/01 09:15:30456",
         ' which is kept as "2024/04/01 09:15:304".
-        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & CInt(dtNow.Millisecond)
+        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try
@@ -377,7 +377,7 @@ Public Class J06011Z画
         Dim sBrowser As String 'Httpリモート情報(ブラウザ情報)
         Dim dtNow As System.DateTime = System.DateTime.Now
 
-        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & CInt(dtNow.Millisecond)
+        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

@@ -422,9 +422,9 @@ Public Class J060111Z画
         '------------------------------------------------------------------------
         Dim dnow As DateTime = DateTime.Now
         ' The string is 19 characters of date and time plus at least one millisecond digit.
-        ' Substring(0, 20) therefore never throws and keeps only the first millisecond digit: 7 ms
-        ' and 712 ms both end in "7".
-        gupdchk(0) = dnow.ToString("yyyy/MM/dd HH:mm:ss") & dnow.Millisecond
+        ' Substring(0, 20) therefore never throws and keeps only the first of the 3 padded digits: 7 ms
+        ' ends in "0" and 712 ms in "7".
+        gupdchk(0) = dnow.ToString("yyyy/MM/dd HH:mm:ss") & dnow.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try
@@ -484,7 +484,7 @@ Public Class J060111Z画
         ' 更新の排他制御チェック用キーセット（コントロールでぶつかるところは排除）
         '------------------------------------------------------------------------
         Dim dnow As DateTime = DateTime.Now
-        gupdchk(0) = dnow.ToString("yyyy/MM/dd HH:mm:ss") & dnow.Millisecond
+        gupdchk(0) = dnow.ToString("yyyy/MM/dd HH:mm:ss") & dnow.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

@@ -89,9 +89,9 @@ Partial Public Class J060111画
         Data_Update = False
         '更新チェック用項目第1
         Dim ctrYear As Date = Date.Now
-        ' Millisecond is appended without zero padding, so the digit kept after the 20-character
-        ' cut is the leading digit of 0 to 999, not a tenths-of-a-second value.
-        gupdchk(0) = ctrYear.ToString("yyyy/MM/dd HH:mm:ss") & ctrYear.Millisecond
+        ' Millisecond is zero-padded to 3 digits, so the digit kept after the 20-character
+        ' cut is the tenths of a second.
+        gupdchk(0) = ctrYear.ToString("yyyy/MM/dd HH:mm:ss") & ctrYear.Millisecond.ToString("000")
 
         '更新チェック用項目第1 xxxx/xx/xx xx:xx:xx 24桁あり、20桁に変換
         gupdchk(0) = gupdchk(0).Substring(0, 20)
@@ -153,7 +153,7 @@ Partial Public Class J060111画
         Dim strMsg As String = System.Reflection.MethodBase.GetCurrentMethod().Name
         '更新チェック用項目第1
         Dim ctrYear As Date = Date.Now
-        gupdchk(0) = ctrYear.ToString("yyyy/MM/dd HH:mm:ss") & ctrYear.Millisecond
+        gupdchk(0) = ctrYear.ToString("yyyy/MM/dd HH:mm:ss") & ctrYear.Millisecond.ToString("000")
 
         '更新チェック用項目第1 xxxx/xx/xx xx:xx:xx 24桁あり、20桁に変換
         gupdchk(0) = gupdchk(0).Substring(0, 20)

@@ -92,11 +92,11 @@ Partial Public Class J060112画
         '更新者チェック
         Dim dtUpdate As DateTime = System.DateTime.Now
         ' The new stamp is the 19-character "yyyy/MM/dd HH:mm:ss" text with Millisecond appended
-        ' unpadded, as 1 to 3 digits. It is set before the statements are built, so anything they
+        ' padded to 3 digits. It is set before the statements are built, so anything they
         ' read from gupdchk(0) sees the new value.
-        gupdchk(0) = dtUpdate.ToString("yyyy/MM/dd HH:mm:ss") & dtUpdate.Millisecond
-        ' Keeps 20 characters: the date-time plus only the first millisecond digit. For example, 7
-        ' ms, 75 ms and 750 ms all end in "7". At least one digit is always appended, so the
+        gupdchk(0) = dtUpdate.ToString("yyyy/MM/dd HH:mm:ss") & dtUpdate.Millisecond.ToString("000")
+        ' Keeps 20 characters: the date-time plus only the tenths digit. For example, 7
+        ' ms and 75 ms end in "0", and 750 ms ends in "7". At least one digit is always appended, so the
         ' string is never shorter than 20 and Substring cannot fail here.
         gupdchk(0) = gupdchk(0).Substring(0, 20)
         Try

@@ -402,10 +402,10 @@ Public Class J060112Z画
 
         UpdChkDateTime = DateTime.Now()
 
-        ' The lock stamp is the time to the second followed by the unpadded millisecond, then cut
+        ' The lock stamp is the time to the second followed by the millisecond padded to 3 digits, then cut
         ' to 20 characters, so only the first millisecond digit is kept. At 09:05:07.450 the text
-        ' "...09:05:07450" becomes "...09:05:074"; at 7 ms it becomes "...09:05:077".
-        gupdchk(0) = UpdChkDateTime.ToString("yyyy/MM/dd HH:mm:ss") & UpdChkDateTime.Millisecond
+        ' "...09:05:07450" becomes "...09:05:074"; at 7 ms it becomes "...09:05:070".
+        gupdchk(0) = UpdChkDateTime.ToString("yyyy/MM/dd HH:mm:ss") & UpdChkDateTime.Millisecond.ToString("000")
         ' Substring(0, 20) cannot run short: the formatted part is always 19 characters and the
         ' millisecond adds at least one digit.
         gupdchk(0) = gupdchk(0).Substring(0, 20)

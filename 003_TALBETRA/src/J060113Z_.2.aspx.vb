@@ -418,12 +418,12 @@ Partial Public Class J060113Z画
 
         '日付の取得と更新日時の設定
         Dim sysDate As DateTime = System.DateTime.Now
-        gupdchk(0) = sysDate.ToString("yyyy/MM/dd HH:mm:ss") & sysDate.Millisecond
+        gupdchk(0) = sysDate.ToString("yyyy/MM/dd HH:mm:ss") & sysDate.Millisecond.ToString("000")
 
-        ' The timestamp above is 19 characters, and the milliseconds are appended without padding,
-        ' so the string is always 20 to 22 characters long and Substring(0, 20) never fails. Only
+        ' The timestamp above is 19 characters, and the milliseconds are padded to 3 digits,
+        ' so the string is always 22 characters long and Substring(0, 20) never fails. Only
         ' the first digit of the milliseconds is kept: 12:34:56 with 345 ms becomes "2024/05/01
-        ' 12:34:563", and 7 ms gives "...12:34:567". This 20-character value is the new UPDCHK
+        ' 12:34:563", and 7 ms gives "...12:34:560". This 20-character value is the new UPDCHK
         ' token.
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 

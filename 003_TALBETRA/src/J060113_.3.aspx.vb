@@ -83,7 +83,7 @@ Partial Public Class J060113画
         Dim RetValue As Boolean = False
         Dim LogMsg As String = System.Reflection.MethodBase.GetCurrentMethod.Name()
         Dim dt As DateTime = DateTime.Now
-        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond
+        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

@@ -574,11 +574,11 @@ Partial Public Class J06011画
         Dim RtnSw As Boolean = False
 
         Dim dtNow As DateTime = DateTime.Now
-        ' "yyyy/MM/dd HH:mm:ss" gives 19 characters and Millisecond is appended unpadded, so
-        ' cutting to 20 keeps only its first digit: 7 ms ends "...:ss7", 45 ms "...:ss4", 123 ms
+        ' "yyyy/MM/dd HH:mm:ss" gives 19 characters and Millisecond is appended padded to 3 digits, so
+        ' cutting to 20 keeps only its first digit: 7 ms ends "...:ss0", 45 ms "...:ss0", 123 ms
         ' "...:ss1". The result is always 20 characters long, since the millisecond text has at
         ' least one digit.
-        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond
+        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try
@@ -644,7 +644,7 @@ Partial Public Class J06011画
         Dim dtNow As DateTime = DateTime.Now
         ' Same 20-character stamp as in the other overload; keep the two in step if the format
         ' changes.
-        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond
+        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

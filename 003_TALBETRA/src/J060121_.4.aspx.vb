@@ -485,12 +485,12 @@ Partial Public Class J060121画
         Dim ret As Boolean = False
         ''更新日時取得
         Dim strDate As DateTime = DateTime.Now
-        ' The stamp is 19 characters of date and time followed by the milliseconds with no zero
-        ' padding. Substring(0, 20) keeps only the first digit of the milliseconds, so 7 ms and
-        ' 789 ms both end in "7". Millisecond always adds at least one digit, so the string is
+        ' The stamp is 19 characters of date and time followed by the milliseconds zero-padded to 3
+        ' digits. Substring(0, 20) keeps only the first digit of the milliseconds, so 7 ms ends in
+        ' "0" and 789 ms in "7". Millisecond always adds three digits, so the string is
         ' never shorter than 20 and Substring cannot throw. gupdchk must hold at least three
         ' elements, as loaded from Session("UpdChk") in Page_Load.
-        gupdchk(0) = strDate.ToString("yyyy/MM/dd HH:mm:ss") & strDate.Millisecond
+        gupdchk(0) = strDate.ToString("yyyy/MM/dd HH:mm:ss") & strDate.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Data_Update = False
@@ -543,7 +543,7 @@ Partial Public Class J060121画
         Dim クラス名 As String = System.Reflection.MethodBase.GetCurrentMethod().Name
         ''更新日時取得
         Dim strDate As DateTime = DateTime.Now
-        gupdchk(0) = strDate.ToString("yyyy/MM/dd HH:mm:ss") & strDate.Millisecond
+        gupdchk(0) = strDate.ToString("yyyy/MM/dd HH:mm:ss") & strDate.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         '更新SQL作成

@@ -483,10 +483,10 @@ Partial Public Class J060122画
 
         Dim dtWK As DateTime = DateTime.Now
         ' The stamp is "yyyy/MM/dd HH:mm:ss" (19 characters) with the millisecond count appended
-        ' unpadded. Cutting to 20 characters keeps only the first digit of that count: 457 ms
-        ' gives "4", 7 ms gives "7", and 70 ms also gives "7". The cut never fails, because at
+        ' padded to 3 digits. Cutting to 20 characters keeps only the first digit of that count: 457 ms
+        ' gives "4", 7 ms gives "0", and 70 ms also gives "0". The cut never fails, because at
         ' least one digit is always appended.
-        gupdchk(0) = dtWK.ToString("yyyy/MM/dd HH:mm:ss") & dtWK.Millisecond
+        gupdchk(0) = dtWK.ToString("yyyy/MM/dd HH:mm:ss") & dtWK.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

@@ -533,9 +533,9 @@ Partial Public Class J060123画
         Dim dtWork As DateTime
 
         dtWork = DateTime.Now
-        ' The 19-character stamp gets the millisecond appended unpadded. Cutting to 20 characters
-        ' keeps only its leading digit, so 7 ms and 700 ms both end in "7".
-        gupdchk(0) = dtWork.ToString("yyyy/MM/dd HH:mm:ss") & dtWork.Millisecond
+        ' The 19-character stamp gets the millisecond appended padded to 3 digits. Cutting to 20 characters
+        ' keeps only its leading digit, the tenths, so 7 ms ends in "0" and 700 ms in "7".
+        gupdchk(0) = dtWork.ToString("yyyy/MM/dd HH:mm:ss") & dtWork.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

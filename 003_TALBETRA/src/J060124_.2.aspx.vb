@@ -336,11 +336,11 @@ Partial Public Class J060124画
         Dim stp As DateTime = DateTime.Now
         ' The new stamp is set before the UPDATE text is built, because both statements write
         ' gupdchk(0) into UPDCHK. "yyyy/MM/dd HH:mm:ss" is 19 characters and the millisecond is
-        ' appended without padding.
-        gupdchk(0) = stp.ToString("yyyy/MM/dd HH:mm:ss") & stp.Millisecond
-        ' Keeps 20 characters, so only the first millisecond digit survives. Milliseconds 7, 70
-        ' and 700 all give the same stamp. The result is never shorter than 20 because at least
-        ' one digit is always appended.
+        ' appended padded to 3 digits.
+        gupdchk(0) = stp.ToString("yyyy/MM/dd HH:mm:ss") & stp.Millisecond.ToString("000")
+        ' Keeps 20 characters, so only the tenths digit survives. Milliseconds 7, 70
+        ' and 0 all give the same stamp. The result is never shorter than 20 because three
+        ' digits are always appended.
         gupdchk(0) = gupdchk(0).Substring(0, 20)  'ミリ秒を短く
         Try
             'SQL文の設定

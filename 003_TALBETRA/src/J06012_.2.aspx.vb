@@ -308,7 +308,7 @@ Public Class J06012画
         Dim rtn As Boolean = False
         Dim wNow As Date = Date.Now
 
-        gupdchk(0) = wNow.ToString("yyyy/MM/dd HH:mm:ss") & wNow.Millisecond
+        gupdchk(0) = wNow.ToString("yyyy/MM/dd HH:mm:ss") & wNow.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)            '更新チェック用
 
         Try
@@ -352,7 +352,7 @@ Public Class J06012画
         Dim rtn As Boolean = False
         Dim wTitle As String = System.Reflection.MethodBase.GetCurrentMethod().Name    'この関数名
         Dim wNow As Date = Date.Now
-        gupdchk(0) = wNow.ToString("yyyy/MM/dd HH:mm:ss") & wNow.Millisecond
+        gupdchk(0) = wNow.ToString("yyyy/MM/dd HH:mm:ss") & wNow.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

@@ -333,9 +333,9 @@ Public Class J06021Z画
 
         '更新キーのセット（エラーコード）
         Dim dtwrk As Date = Date.Now
-        ' The key is "yyyy/MM/dd HH:mm:ss" (19 characters) plus the unpadded millisecond count. At
-        ' 345 ms it reads "...:15345", and at 7 ms it reads "...:157".
-        gupdchk(0) = dtwrk.ToString("yyyy/MM/dd HH:mm:ss") & dtwrk.Millisecond
+        ' The key is "yyyy/MM/dd HH:mm:ss" (19 characters) plus the millisecond count padded to 3 digits. At
+        ' 345 ms it reads "...:15345", and at 7 ms it reads "...:15007".
+        gupdchk(0) = dtwrk.ToString("yyyy/MM/dd HH:mm:ss") & dtwrk.Millisecond.ToString("000")
 
         '更新キーのセット（SQL文）
         gupdchk(0) = gupdchk(0).Substring(0, 20)
@@ -403,7 +403,7 @@ Public Class J06021Z画
 
         '更新キーのセット（エラーコード）
         Dim dtwrk As Date = Date.Now
-        gupdchk(0) = dtwrk.ToString("yyyy/MM/dd HH:mm:ss") & dtwrk.Millisecond
+        gupdchk(0) = dtwrk.ToString("yyyy/MM/dd HH:mm:ss") & dtwrk.Millisecond.ToString("000")
 
         '更新キーのセット（SQL文）
         gupdchk(0) = gupdchk(0).Substring(0, 20)

@@ -315,7 +315,7 @@ Public Class J06022画
 
         Dim dtmTime As DateTime = DateTime.Now
         '更新キー１設定
-        gupdchk(0) = dtmTime.ToString("yyyy/MM/dd HH:mm:ss") & dtmTime.Millisecond
+        gupdchk(0) = dtmTime.ToString("yyyy/MM/dd HH:mm:ss") & dtmTime.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try
@@ -372,7 +372,7 @@ Public Class J06022画
 
         Dim dtmTime As DateTime = DateTime.Now
         '更新キー１設定
-        gupdchk(0) = dtmTime.ToString("yyyy/MM/dd HH:mm:ss") & dtmTime.Millisecond
+        gupdchk(0) = dtmTime.ToString("yyyy/MM/dd HH:mm:ss") & dtmTime.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

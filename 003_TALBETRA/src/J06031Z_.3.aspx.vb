@@ -331,9 +331,9 @@ Partial Public Class J06031Z画
 
         Dim dtnow As DateTime = DateTime.Now
         ' Yields a 20-character token: the 19-character timestamp plus the millisecond, which is
-        ' not zero-padded. Only its first digit survives, so 7 ms gives "…:ss7" and 457 ms gives
+        ' zero-padded to 3 digits. Only its first digit survives, so 7 ms gives "…:ss0" and 457 ms gives
         ' "…:ss4". The length is never below 20, so the Substring cannot throw.
-        gupdchk(0) = dtnow.ToString("yyyy/MM/dd HH:mm:ss") & dtnow.Millisecond()
+        gupdchk(0) = dtnow.ToString("yyyy/MM/dd HH:mm:ss") & dtnow.Millisecond.ToString("000")
         ' Keep this cut at 20 characters unless every writer and reader of the token changes with
         ' it; Data_Update(db) builds the token the same way.
         gupdchk(0) = gupdchk(0).Substring(0, 20)
@@ -389,7 +389,7 @@ Partial Public Class J06031Z画
         Dim methodName As String = System.Reflection.MethodBase.GetCurrentMethod.Name
 
         Dim dtnow As DateTime = DateTime.Now
-        gupdchk(0) = dtnow.ToString("yyyy/MM/dd HH:mm:ss") & dtnow.Millisecond()
+        gupdchk(0) = dtnow.ToString("yyyy/MM/dd HH:mm:ss") & dtnow.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

@@ -400,11 +400,11 @@ Partial Public Class J06032画
 
         '排他制御
         Dim updtime As Date = Date.Now
-        ' The stamp is the date and time in 19 characters plus the millisecond count without zero
-        ' padding, cut to 20 characters, so only the first millisecond digit survives. For
-        ' example, 457 ms keeps "4" and 7 ms keeps "7". It is taken before connecting, so a failed
+        ' The stamp is the date and time in 19 characters plus the millisecond count with zero
+        ' padding to 3 digits, cut to 20 characters, so only the tenths digit survives. For
+        ' example, 457 ms keeps "4" and 7 ms keeps "0". It is taken before connecting, so a failed
         ' save still changes slot 0 but never slots 1 and 2 or the session.
-        gupdchk(0) = updtime.ToString("yyyy/MM/dd HH:mm:ss") & updtime.Millisecond
+        gupdchk(0) = updtime.ToString("yyyy/MM/dd HH:mm:ss") & updtime.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try
@@ -462,7 +462,7 @@ Partial Public Class J06032画
 
         '排他制御
         Dim updtime As Date = Date.Now
-        gupdchk(0) = updtime.ToString("yyyy/MM/dd HH:mm:ss") & updtime.Millisecond
+        gupdchk(0) = updtime.ToString("yyyy/MM/dd HH:mm:ss") & updtime.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

@@ -299,11 +299,11 @@ Partial Public Class J0604画
         Dim ss As String = System.Reflection.MethodBase.GetCurrentMethod().Name
         Dim dw As DateTime = DateTime.Now
 
-        ' The stamp is the 19-character date and time followed by the millisecond with no padding,
+        ' The stamp is the 19-character date and time followed by the millisecond padded to 3 digits,
         ' so Substring(0, 20) keeps only its first digit. Millisecond 456 gives a final 4, and
-        ' both 7 and 700 give 7. The text always has at least 20 characters, so the cut never
+        ' 7 gives 0 and 700 gives 7. The text always has at least 20 characters, so the cut never
         ' fails.
-        gupdchk(0) = dw.ToString("yyyy/MM/dd HH:mm:ss") & dw.Millisecond
+        gupdchk(0) = dw.ToString("yyyy/MM/dd HH:mm:ss") & dw.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         'データベースアクセスとデータ取得

@@ -88,10 +88,10 @@ Partial Public Class J06031画
 
         '更新日付保存
         Dim dt As DateTime = DateTime.Now
-        ' The stamp is 19 characters from the format plus Millisecond with no zero padding, so
-        ' Substring(0, 20) keeps only the first digit of it: 457 ms and 45 ms both end in "4", and
-        ' 7 ms ends in "7".
-        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond
+        ' The stamp is 19 characters from the format plus Millisecond padded to 3 digits, so
+        ' Substring(0, 20) keeps only the first digit of it: 457 ms ends in "4", and 45 ms and
+        ' 7 ms end in "0".
+        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         '更新処理実行
@@ -168,8 +168,8 @@ Partial Public Class J06031画
         '更新日付保存
         Dim dt As DateTime = DateTime.Now
         ' Same 20-character stamp as the other overload: 19 characters of date and time, then the
-        ' first digit of the unpadded Millisecond.
-        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond
+        ' first digit of Millisecond padded to 3 digits.
+        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         '更新処理実行

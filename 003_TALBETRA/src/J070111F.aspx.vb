@@ -101,10 +101,10 @@ Partial Public Class J070111F画
         Data_Update = False
 
         Dim wkDateTime As DateTime = DateTime.Now
-        ' The stamp is the 19-character date-time followed by the unpadded millisecond count, then
+        ' The stamp is the 19-character date-time followed by the millisecond count padded to 3 digits, then
         ' cut to 20 characters, so only the first digit of the count is kept. For example, 47 ms
-        ' and 470 ms both add '4', and 5 ms adds '5'.
-        gupdchk(0) = wkDateTime.ToString("yyyy/MM/dd HH:mm:ss") & wkDateTime.Millisecond
+        ' adds '0', 470 ms adds '4', and 5 ms adds '0'.
+        gupdchk(0) = wkDateTime.ToString("yyyy/MM/dd HH:mm:ss") & wkDateTime.Millisecond.ToString("000")
         ' Millisecond always yields at least one digit, so the string has at least 20 characters
         ' and Substring cannot run past its end.
         gupdchk(0) = gupdchk(0).Substring(0, 20)
@@ -159,7 +159,7 @@ Partial Public Class J070111F画
         Data_Update = False
 
         Dim wkDateTime As DateTime = DateTime.Now
-        gupdchk(0) = wkDateTime.ToString("yyyy/MM/dd HH:mm:ss") & wkDateTime.Millisecond
+        gupdchk(0) = wkDateTime.ToString("yyyy/MM/dd HH:mm:ss") & wkDateTime.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

@@ -406,10 +406,10 @@ Partial Public Class J070111画
 
         '更新値をセット
         Dim CurrentDateTime As Date = Date.Now
-        gupdchk(0) = CurrentDateTime.ToString("yyyy/MM/dd HH:mm:ss") & CurrentDateTime.Millisecond
-        ' The stamp is "yyyy/MM/dd HH:mm:ss" (19 characters) followed by the millisecond without
-        ' zero padding. Cutting it to 20 characters keeps the seconds plus the leading digit of
-        ' the millisecond. For example, 7 ms gives "…:ss7", while 45 ms and 456 ms both give
+        gupdchk(0) = CurrentDateTime.ToString("yyyy/MM/dd HH:mm:ss") & CurrentDateTime.Millisecond.ToString("000")
+        ' The stamp is "yyyy/MM/dd HH:mm:ss" (19 characters) followed by the millisecond with
+        ' zero padding to 3 digits. Cutting it to 20 characters keeps the seconds plus the leading digit of
+        ' the millisecond. For example, 7 ms and 45 ms give "…:ss0", while 456 ms gives
         ' "…:ss4". The string is always at least 20 characters long, so the cut cannot fail.
         gupdchk(0) = gupdchk(0).Substring(0, 20)
         '更新処理
@@ -462,7 +462,7 @@ Partial Public Class J070111画
 
         '更新値をセット
         Dim CurrentDateTime As Date = Date.Now
-        gupdchk(0) = CurrentDateTime.ToString("yyyy/MM/dd HH:mm:ss") & CurrentDateTime.Millisecond
+        gupdchk(0) = CurrentDateTime.ToString("yyyy/MM/dd HH:mm:ss") & CurrentDateTime.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
         '更新処理
         Try

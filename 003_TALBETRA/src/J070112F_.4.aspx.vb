@@ -136,11 +136,11 @@ Partial Public Class J070112F画
 
         '更新時間取得
         Dim dtNow As Date = DateTime.Now
-        ' "yyyy/MM/dd HH:mm:ss" is 19 characters, and the milliseconds are appended without
-        ' padding, so Substring(0, 20) keeps only the first digit of the milliseconds. For
-        ' example, 7 ms and 734 ms both give "7" as the 20th character, and 123 ms gives "1". The
+        ' "yyyy/MM/dd HH:mm:ss" is 19 characters, and the milliseconds are appended padded to 3
+        ' digits, so Substring(0, 20) keeps only the first digit of the milliseconds. For
+        ' example, 7 ms gives "0" and 734 ms gives "7" as the 20th character, and 123 ms gives "1". The
         ' string always has at least 20 characters, so the Substring never throws.
-        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond
+        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try
@@ -213,7 +213,7 @@ Partial Public Class J070112F画
         Dim ProcName As String = System.Reflection.MethodInfo.GetCurrentMethod.Name
         '更新時間取得
         Dim dtNow As Date = DateTime.Now
-        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond
+        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

@@ -431,7 +431,7 @@ Partial Public Class J070112画
         ' The time is taken before connecting, so it marks when the save started.
         Dim nDateTime As Date = Date.Now             ''現在時刻
         ''更新前日付のセット
-        gupdchk(0) = nDateTime.ToString("yyyy/MM/dd HH:mm:ss") & nDateTime.Millisecond         ''秒
+        gupdchk(0) = nDateTime.ToString("yyyy/MM/dd HH:mm:ss") & nDateTime.Millisecond.ToString("000")         ''秒
         ' "yyyy/MM/dd HH:mm:ss" gives 19 characters, so cutting at 20 keeps one digit of the
         ' millisecond count: 2024/03/05 14:07:09 at 345 ms becomes "2024/03/05 14:07:093".
         gupdchk(0) = gupdchk(0).Substring(0, 20)
@@ -490,9 +490,9 @@ Partial Public Class J070112画
         Dim ProcName As String = System.Reflection.MethodInfo.GetCurrentMethod().Name
         Dim nDateTime As Date = Date.Now             ''現在時刻
         ''更新前日付のセット
-        gupdchk(0) = nDateTime.ToString("yyyy/MM/dd HH:mm:ss") & nDateTime.Millisecond         ''秒
+        gupdchk(0) = nDateTime.ToString("yyyy/MM/dd HH:mm:ss") & nDateTime.Millisecond.ToString("000")         ''秒
         ' Same 20-character cut as the other Data_Update overload: 19 characters of date and
-        ' time plus the first digit of Millisecond.
+        ' time plus the first digit of Millisecond padded to 3 digits.
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

@@ -120,11 +120,11 @@ Partial Public Class J07011F画
         ' gupdchk(0) takes the new stamp before the update SQL is built, while gupdchk(1) and
         ' gupdchk(2) still hold the earlier values. On failure gupdchk(0) keeps the new stamp, but
         ' Session("UpdChk") is left as it was.
-        gupdchk(0) = systime.ToString("yyyy/MM/dd HH:mm:ss") & systime.Millisecond
-        ' The stamp is the 19-character "yyyy/MM/dd HH:mm:ss" text followed by the unpadded
+        gupdchk(0) = systime.ToString("yyyy/MM/dd HH:mm:ss") & systime.Millisecond.ToString("000")
+        ' The stamp is the 19-character "yyyy/MM/dd HH:mm:ss" text followed by the 3-digit padded
         ' millisecond count, then cut to 20 characters, so only the first digit of the
         ' milliseconds is kept. A time of 12:34:56 with 345 ms ends in "12:34:563", and with 7 ms
-        ' it ends in "12:34:567". The millisecond count always adds at least one digit, so the cut
+        ' it ends in "12:34:560". The millisecond count always adds at least one digit, so the cut
         ' never runs past the end.
         gupdchk(0) = gupdchk(0).Substring(0, 20)
         Try
@@ -181,7 +181,7 @@ Partial Public Class J07011F画
         Dim strMethodName As String = System.Reflection.MethodBase.GetCurrentMethod().Name
 
         Dim systime As DateTime = DateTime.Now
-        gupdchk(0) = systime.ToString("yyyy/MM/dd HH:mm:ss") & systime.Millisecond
+        gupdchk(0) = systime.ToString("yyyy/MM/dd HH:mm:ss") & systime.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
         Try
 

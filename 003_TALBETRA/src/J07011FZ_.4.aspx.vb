@@ -100,9 +100,9 @@ Partial Public Class J07011FZ画
         '***** ＤＢオープン準備  *****
         Dim DateTimeNow As DateTime = DateTime.Now
         ' The new check value is set before the update statements are built.
-        gupdchk(0) = DateTimeNow.ToString("yyyy/MM/dd HH:mm:ss") & DateTimeNow.Millisecond
-        ' The formatted time is 19 characters and the milliseconds add one to three digits, so
-        ' cutting at 20 keeps only the first millisecond digit: 7 ms and 742 ms both end in "7".
+        gupdchk(0) = DateTimeNow.ToString("yyyy/MM/dd HH:mm:ss") & DateTimeNow.Millisecond.ToString("000")
+        ' The formatted time is 19 characters and the milliseconds add three padded digits, so
+        ' cutting at 20 keeps only the first millisecond digit: 7 ms ends in "0" and 742 ms in "7".
         ' The string is always at least 20 long, so Substring cannot go out of range.
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
@@ -162,9 +162,9 @@ Partial Public Class J07011FZ画
 
         '***** ＤＢオープン準備  *****
         Dim DateTimeNow As DateTime = DateTime.Now
-        gupdchk(0) = DateTimeNow.ToString("yyyy/MM/dd HH:mm:ss") & DateTimeNow.Millisecond
+        gupdchk(0) = DateTimeNow.ToString("yyyy/MM/dd HH:mm:ss") & DateTimeNow.Millisecond.ToString("000")
         ' Same 20-character check value as in the other overload: 19 characters of time plus the
-        ' first digit of the milliseconds.
+        ' first digit of the milliseconds padded to 3 digits.
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         ' No transaction is opened or committed here. The caller owns the connection and its

@@ -95,7 +95,7 @@ Partial Public Class J07013F画
         '----- 戻り値 -----
         Data_Update = False
         Dim th_now As System.DateTime = System.DateTime.Now
-        gupdchk(0) = th_now.ToString("yyyy/MM/dd HH:mm:ss") & th_now.Millisecond
+        gupdchk(0) = th_now.ToString("yyyy/MM/dd HH:mm:ss") & th_now.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
         '----- ＤＢ更新 -----
         Try
@@ -147,7 +147,7 @@ Partial Public Class J07013F画
 
     Dim sMethod As String = System.Reflection.MethodBase.GetCurrentMethod.Name
     Dim th_now As System.DateTime = System.DateTime.Now
-    gupdchk(0) = th_now.ToString("yyyy/MM/dd HH:mm:ss") & th_now.Millisecond
+    gupdchk(0) = th_now.ToString("yyyy/MM/dd HH:mm:ss") & th_now.Millisecond.ToString("000")
     gupdchk(0) = gupdchk(0).Substring(0, 20)
     '----- ＤＢ更新 -----
     Try

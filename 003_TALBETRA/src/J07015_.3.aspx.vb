@@ -412,12 +412,12 @@ Partial Public Class J07015画
         '更新チェック用に追加
         Dim dt As DateTime
         dt = DateTime.Now
-        ' The stamp is the 19-character "yyyy/MM/dd HH:mm:ss" text followed by the unpadded
-        ' millisecond count, and Substring(0, 20) keeps only the first digit of that count. For
-        ' example, 7 ms, 745 ms and 789 ms all end in "7", while 45 ms ends in "4". The string is
+        ' The stamp is the 19-character "yyyy/MM/dd HH:mm:ss" text followed by the
+        ' 3-digit padded millisecond count, and Substring(0, 20) keeps only its first digit. For
+        ' example, 745 ms and 789 ms end in "7", while 7 ms and 45 ms end in "0". The string is
         ' never shorter than 20 characters, so the Substring cannot fail. This runs before the
         ' Try, so gupdchk must already hold at least two elements from Session("UpdChk").
-        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond
+        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try
@@ -475,7 +475,7 @@ Partial Public Class J07015画
         '更新チェック用に追加
         Dim dt As DateTime
         dt = DateTime.Now
-        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond
+        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

@@ -113,11 +113,11 @@ Partial Public Class J07016F画
         Data_Update = False                'データ処理(更新)
         '更新用システム時刻を取得
         Dim dtnow As System.DateTime = System.DateTime.Now
-        ' The stamp is "yyyy/MM/dd HH:mm:ss" (19 characters) followed by the millisecond with no
-        ' zero padding, so it is always at least 20 characters long and the Substring below never
+        ' The stamp is "yyyy/MM/dd HH:mm:ss" (19 characters) followed by the millisecond with
+        ' padding to 3 digits, so it is always at least 20 characters long and the Substring below never
         ' runs short. Cutting at 20 keeps only the first digit of the millisecond: 734 ms adds
-        ' "7", 58 ms adds "5".
-        gupdchk(0) = dtnow.ToString("yyyy/MM/dd HH:mm:ss") & dtnow.Millisecond
+        ' "7", 58 ms adds "0".
+        gupdchk(0) = dtnow.ToString("yyyy/MM/dd HH:mm:ss") & dtnow.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
         '---------------------------------------------------------------------------------------------
         'データベース更新処理
@@ -183,7 +183,7 @@ Partial Public Class J07016F画
 
         '更新用システム時刻を取得
         Dim dtnow As System.DateTime = System.DateTime.Now
-        gupdchk(0) = dtnow.ToString("yyyy/MM/dd HH:mm:ss") & dtnow.Millisecond
+        gupdchk(0) = dtnow.ToString("yyyy/MM/dd HH:mm:ss") & dtnow.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
         '---------------------------------------------------------------------------------------------
         'データベース更新処理

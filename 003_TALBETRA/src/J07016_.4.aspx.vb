@@ -406,9 +406,9 @@ Partial Public Class J07016画
         Dim DT As DateTime
 
         DT = DateTime.Now
-        gupdchk(0) = DT.ToString("yyyy/MM/dd HH:mm:ss") & DT.Millisecond
-        ' The format gives 19 characters and the millisecond count is appended without padding, so
-        ' cutting at 20 keeps only its first digit: 7 ms gives "...:ss7" and 457 ms gives
+        gupdchk(0) = DT.ToString("yyyy/MM/dd HH:mm:ss") & DT.Millisecond.ToString("000")
+        ' The format gives 19 characters and the millisecond count is padded to 3 digits, so
+        ' cutting at 20 keeps only its first digit: 7 ms gives "...:ss0" and 457 ms gives
         ' "...:ss4". The result is always exactly 20 characters long.
         gupdchk(0) = gupdchk(0).Substring(0, 20)
         Try
@@ -471,7 +471,7 @@ Partial Public Class J07016画
         Dim DT As DateTime
 
         DT = DateTime.Now
-        gupdchk(0) = DT.ToString("yyyy/MM/dd HH:mm:ss") & DT.Millisecond
+        gupdchk(0) = DT.ToString("yyyy/MM/dd HH:mm:ss") & DT.Millisecond.ToString("000")
         ' This is the same 20-character stamp as in the other overload. gupdchk(0) keeps the new
         ' value even when the update below fails, while gupdchk(1) still holds the last committed
         ' one.

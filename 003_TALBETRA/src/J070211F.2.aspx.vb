@@ -108,7 +108,7 @@ Partial Public Class J070211F画
 
         '更新チェック項目設定
         Dim dtmMySystemSeconds As System.DateTime = System.DateTime.Now
-        gupdchk(0) = dtmMySystemSeconds.ToString("yyyy/MM/dd HH:mm:ss") & dtmMySystemSeconds.Millisecond
+        gupdchk(0) = dtmMySystemSeconds.ToString("yyyy/MM/dd HH:mm:ss") & dtmMySystemSeconds.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20) 'ミリ秒除く
         Try
 
@@ -160,7 +160,7 @@ Partial Public Class J070211F画
 
         '更新チェック項目設定
         Dim dtmMySystemSeconds As System.DateTime = System.DateTime.Now
-        gupdchk(0) = dtmMySystemSeconds.ToString("yyyy/MM/dd HH:mm:ss") & dtmMySystemSeconds.Millisecond
+        gupdchk(0) = dtmMySystemSeconds.ToString("yyyy/MM/dd HH:mm:ss") & dtmMySystemSeconds.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20) 'ミリ秒除く
         Try
             'JISY08KF721の更新

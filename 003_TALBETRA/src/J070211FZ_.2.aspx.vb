@@ -124,10 +124,10 @@ Partial Public Class J070211FZ画
 
         '更新チェック用変数設定
         Dim nowDateTime As DateTime = DateTime.Now
-        ' The format gives 19 characters and the millisecond is appended without padding as one to
-        ' three digits. The Substring therefore never runs short, and it keeps only the first
-        ' digit of the millisecond: 7 ms and 700 ms both end in "7", and 45 ms ends in "4".
-        gupdchk(0) = nowDateTime.ToString("yyyy/MM/dd HH:mm:ss") & nowDateTime.Millisecond
+        ' The format gives 19 characters and the millisecond is appended padded to three
+        ' digits. The Substring therefore never runs short, and it keeps only the first
+        ' digit of the millisecond, the tenths: 7 ms and 45 ms end in "0", and 700 ms ends in "7".
+        gupdchk(0) = nowDateTime.ToString("yyyy/MM/dd HH:mm:ss") & nowDateTime.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try
@@ -190,7 +190,7 @@ Partial Public Class J070211FZ画
 
         '更新チェック用変数設定
         Dim nowDateTime As DateTime = DateTime.Now
-        gupdchk(0) = nowDateTime.ToString("yyyy/MM/dd HH:mm:ss") & nowDateTime.Millisecond
+        gupdchk(0) = nowDateTime.ToString("yyyy/MM/dd HH:mm:ss") & nowDateTime.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         ' This overload neither connects nor opens a transaction; the caller owns both. Failures

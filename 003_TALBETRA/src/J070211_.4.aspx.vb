@@ -407,11 +407,11 @@ Partial Public Class J070211画
         Dim dtNow As DateTime
 
         dtNow = DateTime.Now
-        ' The token is the 19-character time text plus Millisecond without zero padding, then cut
+        ' The token is the 19-character time text plus Millisecond padded to 3 digits, then cut
         ' to 20 characters, so only the first millisecond digit is kept. Millisecond 456 gives 22
-        ' characters cut to end in 4, and Millisecond 7 gives exactly 20. The text is never
+        ' characters cut to end in 4, and Millisecond 7 ends in 0. The text is never
         ' shorter than 20, so Substring cannot fail.
-        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond
+        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
         Try
             'DB接続・オープン
@@ -465,7 +465,7 @@ Partial Public Class J070211画
         Dim dtNow As DateTime
 
         dtNow = DateTime.Now
-        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond
+        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
         ' This overload never connects, begins, commits or rolls back; the caller owns the
         ' connection and transaction and must roll back when this throws.

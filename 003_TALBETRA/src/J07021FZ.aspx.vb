@@ -118,7 +118,7 @@ Partial Public Class J07021FZ画
 
         '更新日付設定
         Dim dtnow As DateTime = DateTime.Now
-        gupdchk(0) = dtnow.ToString("yyyy/MM/dd HH:mm:ss") & dtnow.Millisecond
+        gupdchk(0) = dtnow.ToString("yyyy/MM/dd HH:mm:ss") & dtnow.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
         Try
             '接続文字列をWebconfigから取得する場合：カッコ内なし（共通）
@@ -165,7 +165,7 @@ Partial Public Class J07021FZ画
         Dim MethodName As String = System.Reflection.MethodBase.GetCurrentMethod().Name
         '更新日付設定
         Dim dtnow As DateTime = DateTime.Now
-        gupdchk(0) = dtnow.ToString("yyyy/MM/dd HH:mm:ss") & dtnow.Millisecond
+        gupdchk(0) = dtnow.ToString("yyyy/MM/dd HH:mm:ss") & dtnow.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
         Try
 

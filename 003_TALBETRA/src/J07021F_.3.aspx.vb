@@ -93,10 +93,10 @@ Partial Public Class J07021F画
 
         '最終更新日時の取得
         Dim d As Date = Date.Now
-        ' The format part is always 19 characters and the millisecond is appended without padding,
+        ' The format part is always 19 characters and the millisecond is padded to 3 digits,
         ' so the 20-character cut keeps only its leading digit. For example, 345 ms gives a final
-        ' digit of '3' and 7 ms gives '7', so 7 ms and 700 ms produce the same stamp.
-        gupdchk(0) = d.ToString("yyyy/MM/dd HH:mm:ss") & d.Millisecond
+        ' digit of '3' and 7 ms gives '0', so 7 ms and 700 ms produce different stamps.
+        gupdchk(0) = d.ToString("yyyy/MM/dd HH:mm:ss") & d.Millisecond.ToString("000")
         updchk = gupdchk(0).Substring(0, 20)
         ' This value is written to the record as its new stamp. It is overwritten before the
         ' update runs, so it has already changed even if the update later fails.
@@ -159,7 +159,7 @@ Partial Public Class J07021F画
 
         '最終更新日時の取得
         Dim d As Date = Date.Now
-        gupdchk(0) = d.ToString("yyyy/MM/dd HH:mm:ss") & d.Millisecond
+        gupdchk(0) = d.ToString("yyyy/MM/dd HH:mm:ss") & d.Millisecond.ToString("000")
         updchk = gupdchk(0).Substring(0, 20)
         gupdchk(0) = updchk
         Try

@@ -414,11 +414,11 @@ Partial Public Class J07021画
 
         '更新チェック処理
         Dim dte As DateTime = DateTime.Now
-        ' "yyyy/MM/dd HH:mm:ss" is always 19 characters and the millisecond count is added without
-        ' padding, so the text is at least 20 long and the cut keeps only the first millisecond
-        ' digit: 123 ms adds "1", 7 ms adds "7". The stamp is set before the Try, so gupdchk(0)
+        ' "yyyy/MM/dd HH:mm:ss" is always 19 characters and the millisecond count is padded to 3
+        ' digits, so the text is at least 20 long and the cut keeps only the first millisecond
+        ' digit: 123 ms adds "1", 7 ms adds "0". The stamp is set before the Try, so gupdchk(0)
         ' changes even when the save then fails.
-        gupdchk(0) = dte.ToString("yyyy/MM/dd HH:mm:ss") & dte.Millisecond
+        gupdchk(0) = dte.ToString("yyyy/MM/dd HH:mm:ss") & dte.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         'トランザクション開始
@@ -472,7 +472,7 @@ Partial Public Class J07021画
 
         '更新チェック処理
         Dim dte As DateTime = DateTime.Now
-        gupdchk(0) = dte.ToString("yyyy/MM/dd HH:mm:ss") & dte.Millisecond
+        gupdchk(0) = dte.ToString("yyyy/MM/dd HH:mm:ss") & dte.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
 

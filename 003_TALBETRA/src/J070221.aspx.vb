@@ -417,9 +417,9 @@ Partial Public Class J070221画
         Dim Transaction_Flg As Boolean = False
         Dim result As Boolean = False
         Dim dtNOW As DateTime = DateTime.Now
-        ' The format gives 19 characters plus an unpadded millisecond count. Cutting to 20 keeps
-        ' only its first digit, so 7 ms and 700 ms both add "7", and 345 ms adds "3".
-        gupdchk(0) = dtNOW.ToString("yyyy/MM/dd HH:mm:ss") & dtNOW.Millisecond
+        ' The format gives 19 characters plus the millisecond count padded to 3 digits. Cutting to 20 keeps
+        ' only its first digit, so 7 ms adds "0", 700 ms adds "7", and 345 ms adds "3".
+        gupdchk(0) = dtNOW.ToString("yyyy/MM/dd HH:mm:ss") & dtNOW.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try
@@ -469,7 +469,7 @@ Partial Public Class J070221画
         Dim result As Boolean = False
         Dim methodNM As String = MethodBase.GetCurrentMethod().Name
         Dim dtNOW As DateTime = DateTime.Now
-        gupdchk(0) = dtNOW.ToString("yyyy/MM/dd HH:mm:ss") & dtNOW.Millisecond
+        gupdchk(0) = dtNOW.ToString("yyyy/MM/dd HH:mm:ss") & dtNOW.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

@@ -119,11 +119,11 @@ Partial Public Class J070221F画
         Dim dtNow As New DateTime               '現在日付
 
         dtNow = DateTime.Now
-        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond
-        ' The stamp is the 19-character "yyyy/MM/dd HH:mm:ss" text followed by the unpadded
+        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond.ToString("000")
+        ' The stamp is the 19-character "yyyy/MM/dd HH:mm:ss" text followed by the 3-digit padded
         ' millisecond count, cut to 20 characters. Only the first digit of the milliseconds
-        ' survives, so 7 ms, 70 ms and 742 ms all end in "7". The cut never fails because the
-        ' millisecond count always adds at least one digit.
+        ' survives (the tenths), so 7 ms and 70 ms end in "0" and 742 ms in "7". The cut never
+        ' fails because the millisecond count always adds three digits.
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try
@@ -197,9 +197,9 @@ Partial Public Class J070221F画
 
         Dim dtNow As New DateTime               '現在日付
         dtNow = DateTime.Now
-        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond
+        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond.ToString("000")
         ' This is the same 20-character stamp as in the transactional overload: the seconds plus
-        ' the first digit of the unpadded millisecond count.
+        ' the first digit of the millisecond count padded to 3 digits.
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

@@ -95,10 +95,10 @@ Partial Public Class J07022F画
         Dim flg As Boolean = False
         '更新チェック用
         Dim dt As Date = DateTime.Now()
-        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond
+        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond.ToString("000")
         ' The stamp is the 19-character "yyyy/MM/dd HH:mm:ss" text plus the millisecond, cut to 20
-        ' characters, so only the first digit of the millisecond is kept. Milliseconds are not
-        ' zero-padded: 457 ms keeps 4, 57 ms keeps 5 and 7 ms keeps 7.
+        ' characters, so only the first digit of the millisecond is kept. Milliseconds are
+        ' zero-padded to 3 digits: 457 ms keeps 4, 57 ms keeps 0 and 7 ms keeps 0.
         gupdchk(0) = gupdchk(0).Substring(0, 20)    '2009/10/27 追加
 
         Try
@@ -167,9 +167,9 @@ Partial Public Class J07022F画
         Dim ClassName As String = System.Reflection.MethodBase.GetCurrentMethod().Name
         '更新チェック用
         Dim dt As Date = DateTime.Now()
-        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond
+        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond.ToString("000")
         ' The stamp is built the same way as in the other overload: 20 characters, with only the
-        ' first digit of the millisecond.
+        ' first digit of the millisecond padded to 3 digits.
         gupdchk(0) = gupdchk(0).Substring(0, 20)    '2009/10/27 追加
         Try
             sql = Sql_Update_Set_01()

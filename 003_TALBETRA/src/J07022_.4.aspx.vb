@@ -364,10 +364,10 @@ Partial Public Class J07022画
         ' gupdchk must already hold at least two elements. It is only filled from
         ' Session("UpdChk") in Page_Load, so with no session entry this write fails before any
         ' database work.
-        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond
-        ' "yyyy/MM/dd HH:mm:ss" is 19 characters, and the millisecond is appended without padding.
+        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond.ToString("000")
+        ' "yyyy/MM/dd HH:mm:ss" is 19 characters, and the millisecond is padded to 3 digits.
         ' The text is therefore always at least 20 long, so this cut cannot throw. Only the
-        ' leading millisecond digit survives: 345 ms gives "...:ss3", and 7 ms gives "...:ss7".
+        ' leading millisecond digit survives: 345 ms gives "...:ss3", and 7 ms gives "...:ss0".
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 #If debug = 0 Then
         Try
@@ -415,7 +415,7 @@ Partial Public Class J07022画
         procName = System.Reflection.MethodBase.GetCurrentMethod.Name
 
         Dim dt As DateTime = DateTime.Now
-        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond
+        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
         Try
             sql = Sql_Update_Set_01()

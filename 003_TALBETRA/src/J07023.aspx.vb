@@ -392,11 +392,11 @@ Partial Public Class J07023画
 
         'SQL文の編集
         Dim dtNow As DateTime = DateTime.Now
-        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond     'ミリ秒をセット
-        ' "yyyy/MM/dd HH:mm:ss" is always 19 characters and the millisecond is appended without
-        ' zero padding, so cutting to 20 keeps only the first digit of the millisecond number.
+        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond.ToString("000")     'ミリ秒をセット
+        ' "yyyy/MM/dd HH:mm:ss" is always 19 characters and the millisecond is appended with
+        ' zero padding to 3 digits, so cutting to 20 keeps the first digit of the padded number.
         ' Example: 12:34:56.789 gives "2024/05/01 12:34:56789" and keeps "2024/05/01 12:34:567",
-        ' while 12:34:56.045 gives "2024/05/01 12:34:5645" and keeps "2024/05/01 12:34:564". The
+        ' while 12:34:56.045 gives "2024/05/01 12:34:56045" and keeps "2024/05/01 12:34:560". The
         ' string is never shorter than 20 characters, so Substring cannot throw here.
         gupdchk(0) = gupdchk(0).Substring(0, 20)                                   '先頭から20文字を取得
         Try
@@ -451,9 +451,9 @@ Partial Public Class J07023画
         Dim Sub_Name = System.Reflection.MethodBase.GetCurrentMethod().Name
         'SQL文の編集
         Dim dtNow As DateTime = DateTime.Now
-        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond     'ミリ秒をセット
+        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond.ToString("000")     'ミリ秒をセット
         ' Same 20-character stamp as in the other Data_Update: 19 characters of date and time plus
-        ' the first digit of the unpadded millisecond.
+        ' the first digit of the millisecond padded to 3 digits.
         gupdchk(0) = gupdchk(0).Substring(0, 20)                                   '先頭から20文字を取得
         Try
 

@@ -111,10 +111,10 @@ Partial Public Class J07023F画
         Data_Update = False
         Dim timeSt As DateTime = DateTime.Now
         ' Builds the new update stamp from the date-time text, which is 19 characters, followed by
-        ' the unpadded millisecond count.
-        gupdchk(0) = timeSt.ToString("yyyy/MM/dd HH:mm:ss") & timeSt.Millisecond
-        ' Keeps 20 characters, so only the first digit of the millisecond count survives. For
-        ' example, 742 ms and 7 ms both add "7". Millisecond always adds at least one digit, so
+        ' the millisecond count padded to 3 digits.
+        gupdchk(0) = timeSt.ToString("yyyy/MM/dd HH:mm:ss") & timeSt.Millisecond.ToString("000")
+        ' Keeps 20 characters, so only the tenths digit of the millisecond count survives. For
+        ' example, 742 ms adds "7" and 7 ms adds "0". Millisecond always adds at least one digit, so
         ' Substring never runs short.
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
@@ -179,8 +179,8 @@ Partial Public Class J07023F画
 
         Dim timeSt As DateTime = DateTime.Now
         ' Builds the same 20-character stamp as the other overload, keeping only the first digit
-        ' of the millisecond count.
-        gupdchk(0) = timeSt.ToString("yyyy/MM/dd HH:mm:ss") & timeSt.Millisecond
+        ' of the millisecond count padded to 3 digits.
+        gupdchk(0) = timeSt.ToString("yyyy/MM/dd HH:mm:ss") & timeSt.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

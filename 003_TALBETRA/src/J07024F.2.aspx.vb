@@ -126,11 +126,11 @@ Partial Public Class J07024F画
 
         '更新チェック
         Dim kstr As DateTime = DateTime.Now
-        ' The stamp is a 19-character date-time followed by the millisecond count, which is not
-        ' zero-padded; cutting to 20 characters keeps only its first digit, so 7 ms and 700 ms
-        ' both end in "7". The millisecond part always has at least one digit, so the string is
-        ' never shorter than 20.
-        gupdchk(0) = kstr.ToString("yyyy/MM/dd HH:mm:ss") & CStr(kstr.Millisecond)
+        ' The stamp is a 19-character date-time followed by the millisecond count, which is
+        ' zero-padded to 3 digits; cutting to 20 characters keeps only its first digit, so 7 ms
+        ' ends in "0" and 700 ms in "7". The millisecond part always has three digits, so the
+        ' string is never shorter than 20.
+        gupdchk(0) = kstr.ToString("yyyy/MM/dd HH:mm:ss") & kstr.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         'レコードの更新用ＳＱＬ文の設定
@@ -198,7 +198,7 @@ Partial Public Class J07024F画
 
         '更新チェック
         Dim kstr As DateTime = DateTime.Now
-        gupdchk(0) = kstr.ToString("yyyy/MM/dd HH:mm:ss") & CStr(kstr.Millisecond)
+        gupdchk(0) = kstr.ToString("yyyy/MM/dd HH:mm:ss") & kstr.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         'レコードの更新用ＳＱＬ文の設定

@@ -406,12 +406,12 @@ Partial Public Class J07024画
         ' the page loaded. Otherwise gupdchk is Nothing and this assignment throws before any
         ' connection is opened.
         Dim updtime As DateTime = DateTime.Now
-        ' The stamp is the time to the second followed by the milliseconds with no zero padding,
+        ' The stamp is the time to the second followed by the milliseconds zero-padded to 3 digits,
         ' cut to 20 characters, so only the first millisecond digit is kept. A time of
-        ' 12:34:56.789 gives "...12:34:56789", which is cut to "...12:34:567". 5 ms and 500 ms
-        ' both end in 5. The "/" and ":" in the format are the current culture's date and time
+        ' 12:34:56.789 gives "...12:34:56789", which is cut to "...12:34:567". 5 ms ends in 0 and 500 ms
+        ' in 5. The "/" and ":" in the format are the current culture's date and time
         ' separators.
-        gupdchk(0) = updtime.ToString("yyyy/MM/dd HH:mm:ss") & updtime.Millisecond
+        gupdchk(0) = updtime.ToString("yyyy/MM/dd HH:mm:ss") & updtime.Millisecond.ToString("000")
         ' Substring(0, 20) cannot fail, because the 19-character date and time prefix always gets
         ' at least one millisecond digit.
         gupdchk(0) = gupdchk(0).Substring(0, 20)
@@ -471,7 +471,7 @@ Partial Public Class J07024画
 
         ' 処理時間チェック用
         Dim updtime As DateTime = DateTime.Now
-        gupdchk(0) = updtime.ToString("yyyy/MM/dd HH:mm:ss") & updtime.Millisecond
+        gupdchk(0) = updtime.ToString("yyyy/MM/dd HH:mm:ss") & updtime.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

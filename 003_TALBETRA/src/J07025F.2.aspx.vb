@@ -109,7 +109,7 @@ Partial Class J07025F画
         ' This builds the same 20-character stamp as the other Data_Update overload. Both must
         ' produce the same length and format, because the value goes into Session("UpdChk") either
         ' way.
-        gupdchk(0) = Now.ToString("yyyy/MM/dd HH:mm:ss") & Now.Millisecond
+        gupdchk(0) = Now.ToString("yyyy/MM/dd HH:mm:ss") & Now.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
         Try
             db.Connect("kokuho", "kokuho", "kokuho", -1)
@@ -158,11 +158,11 @@ Partial Class J07025F画
         Data_Update = False
         Dim strMethodName As String = System.Reflection.MethodBase.GetCurrentMethod.Name
         Dim Now As DateTime = DateTime.Now
-        ' The stamp is 19 characters of date and time plus the millisecond digits, and the cut
-        ' keeps only the first millisecond digit. At 457 ms it keeps "4", but at 45 ms it also
-        ' keeps "4". Because the millisecond adds at least one digit, the string is never shorter
+        ' The stamp is 19 characters of date and time plus the millisecond padded to 3 digits, and the cut
+        ' keeps only the first millisecond digit. At 457 ms it keeps "4", and at 45 ms it
+        ' keeps "0". Because the millisecond adds at least one digit, the string is never shorter
         ' than 20 and the Substring cannot throw.
-        gupdchk(0) = Now.ToString("yyyy/MM/dd HH:mm:ss") & Now.Millisecond
+        gupdchk(0) = Now.ToString("yyyy/MM/dd HH:mm:ss") & Now.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
         Try
             '----- J07025F TABLE UPDATE SQL ----------------------------

@@ -395,13 +395,13 @@ Partial Public Class J07025画
         Data_Update = False
 
         Dim dtNow As DateTime = DateTime.Now
-        ' The stamp is "yyyy/MM/dd HH:mm:ss" (19 characters) followed by the unpadded millisecond
-        ' value, cut to 20 characters, so only the first millisecond digit survives. For example,
-        ' 2024/01/05 09:30:15 at 250 ms gives "2024/01/05 09:30:152", and at 7 ms or 700 ms it
-        ' gives "2024/01/05 09:30:157". The millisecond always adds at least one digit, so the
+        ' The stamp is "yyyy/MM/dd HH:mm:ss" (19 characters) followed by the millisecond
+        ' value padded to 3 digits, cut to 20 characters, so only the tenths digit survives. For example,
+        ' 2024/01/05 09:30:15 at 250 ms gives "2024/01/05 09:30:152", at 700 ms it gives
+        ' "2024/01/05 09:30:157" and at 7 ms "...:150". The millisecond always adds at least one digit, so the
         ' Substring call never runs short. gupdchk must already hold at least two elements from
         ' Session("UpdChk"), because this runs before the Try block.
-        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond
+        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try
@@ -452,7 +452,7 @@ Partial Public Class J07025画
         Dim dtNow As DateTime = DateTime.Now
         ' Same 20-character stamp as in the version that opens its own connection, and the same
         ' two-element requirement on gupdchk.
-        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond
+        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

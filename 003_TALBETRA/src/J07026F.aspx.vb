@@ -111,11 +111,11 @@ Partial Public Class J07026F画
         ' One Date.Now value is taken for the whole save, so gupdchk(1) and gupdchk(2) end up
         ' holding the identical stamp.
         Dim upddate As Date = Date.Now                          ' 更新年月日退避
-        gupdchk(0) = upddate.ToString("yyyy/MM/dd HH:mm:ss") & upddate.Millisecond  ' 退避データセット
+        gupdchk(0) = upddate.ToString("yyyy/MM/dd HH:mm:ss") & upddate.Millisecond.ToString("000")  ' 退避データセット
 
-        ' "yyyy/MM/dd HH:mm:ss" is 19 characters and the millisecond is appended without zero
-        ' padding, so cutting at 20 keeps only its first digit. For example, 789 ms and 7 ms both
-        ' end in "7". Substring cannot fail here, because at least one digit is always appended.
+        ' "yyyy/MM/dd HH:mm:ss" is 19 characters and the millisecond is appended with zero
+        ' padding to 3 digits, so cutting at 20 keeps its first digit. For example, 789 ms ends
+        ' in "7", 7 ms in "0". Substring cannot fail, because at least one digit is always appended.
         gupdchk(0) = gupdchk(0).Substring(0, 20)  'ミリ秒管理追加
 
         Try
@@ -187,9 +187,9 @@ Partial Public Class J07026F画
         Dim sFncNam As String = System.Reflection.MethodBase.GetCurrentMethod.Name
 
         Dim upddate As Date = Date.Now                          ' 更新年月日退避
-        gupdchk(0) = upddate.ToString("yyyy/MM/dd HH:mm:ss") & upddate.Millisecond  ' 退避データセット
+        gupdchk(0) = upddate.ToString("yyyy/MM/dd HH:mm:ss") & upddate.Millisecond.ToString("000")  ' 退避データセット
         ' The same 20-character rule as the other overload applies: the 19-character date and time
-        ' plus the first digit of the millisecond.
+        ' plus the first digit of the millisecond padded to 3 digits.
         gupdchk(0) = gupdchk(0).Substring(0, 20)  'ミリ秒管理追加
 
         Try

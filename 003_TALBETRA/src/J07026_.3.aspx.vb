@@ -389,11 +389,11 @@ Partial Public Class J07026画
 
         '更新チェック用キーセット
         Dim dtNow As Date = Date.Now
-        ' The "yyyy/MM/dd HH:mm:ss" part is 19 characters and Millisecond is appended without
-        ' padding, so cutting to 20 keeps only its first digit. 7 ms and 700 ms both end in 7, and
+        ' The "yyyy/MM/dd HH:mm:ss" part is 19 characters and Millisecond is padded to 3
+        ' digits, so cutting to 20 keeps the tenths digit. 7 ms ends in 0, 700 ms ends in 7, and
         ' 456 ms ends in 4. This length holds only while the culture's date and time separators
         ' are one character each. The stamp is set before the SQL text is built.
-        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond
+        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)   '少し手抜き
 
 
@@ -452,7 +452,7 @@ Partial Public Class J07026画
         '更新チェック用キーセット
         Dim dtNow As Date = Date.Now
         ' Same 20-character stamp as in the other overload, set before the SQL text is built.
-        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond
+        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)   '少し手抜き
 
         Try

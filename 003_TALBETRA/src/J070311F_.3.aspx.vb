@@ -101,10 +101,10 @@ Partial Public Class J070311F画
 
         Dim dt As Date = Date.Now
 
-        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond
-        ' The stamp is the 19-character "yyyy/MM/dd HH:mm:ss" text followed by the unpadded
+        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond.ToString("000")
+        ' The stamp is the 19-character "yyyy/MM/dd HH:mm:ss" text followed by the 3-digit padded
         ' millisecond, and cutting it to 20 characters keeps only the millisecond's first digit,
-        ' so 5 ms and 500 ms both end in "5". Millisecond always adds at least one digit, so
+        ' so 5 ms ends in "0" and 500 ms in "5". Millisecond always adds at least one digit, so
         ' Substring never runs short.
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
@@ -172,7 +172,7 @@ Partial Public Class J070311F画
         dbname = System.Reflection.MethodBase.GetCurrentMethod().Name
         Dim dt As Date = Date.Now
 
-        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond
+        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

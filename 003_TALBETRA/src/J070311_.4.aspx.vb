@@ -409,10 +409,10 @@ Partial Public Class J070311画
         Dim dt As Date
 
         dt = Date.Now
-        ' The stamp is "yyyy/MM/dd HH:mm:ss" (19 characters) plus the milliseconds without
-        ' padding, cut to 20 characters. Example: 14:07:09 with 532 ms keeps "…14:07:095", while 7
-        ' ms keeps "…14:07:097". Only the first digit of the milliseconds survives.
-        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond
+        ' The stamp is "yyyy/MM/dd HH:mm:ss" (19 characters) plus the milliseconds padded to 3
+        ' digits, cut to 20 characters. Example: 14:07:09 with 532 ms keeps "…14:07:095", while 7
+        ' ms keeps "…14:07:090". Only the tenths digit of the milliseconds survives.
+        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try
@@ -465,7 +465,7 @@ Partial Public Class J070311画
         Dim MethodName As String = System.Reflection.MethodBase.GetCurrentMethod.Name
 
         dt = Date.Now
-        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond
+        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

@@ -106,11 +106,11 @@ Partial Public Class J07031F画
 
         Dim dt As Date = DateTime.Now
         ' The stamp is "yyyy/MM/dd HH:mm:ss" (19 characters) followed by the millisecond count
-        ' without padding, then cut to 20 characters, so only the first digit of that count is
+        ' padded to 3 digits, then cut to 20 characters, so only the first digit of that count is
         ' kept. At 12:34:56 with 789 ms the stamp ends "12:34:567". A count of 45 ms and one of
-        ' 450 ms both give "4". The count always has at least one digit, so the string is never
+        ' 450 ms give "0" and "4". The count always has at least one digit, so the string is never
         ' shorter than 20 and Substring cannot throw.
-        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond   'ミリ秒を追加(重複対策)
+        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond.ToString("000")   'ミリ秒を追加(重複対策)
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try
@@ -172,7 +172,7 @@ Partial Public Class J07031F画
         Dim mn As String = System.Reflection.MethodBase.GetCurrentMethod().Name
 
         Dim dt As Date = DateTime.Now
-        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond   'ミリ秒を追加(重複対策)
+        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond.ToString("000")   'ミリ秒を追加(重複対策)
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

@@ -409,13 +409,13 @@ Partial Public Class J07031画
         Dim dtToday As DateTime = DateTime.Now()
         ' gupdchk must already hold at least two elements from Session("UpdChk"). This line is
         ' outside the Try, so a missing array throws here and no message box is shown. The stamp
-        ' is 19 characters of date and time followed by the millisecond count without padding. It
+        ' is 19 characters of date and time followed by the millisecond count padded to 3 digits. It
         ' is therefore always at least 20 characters long, so the cut below cannot fail. Example:
-        ' 2024/03/15 10:20:30 with 45 ms gives "2024/03/15 10:20:3045", cut to "2024/03/15
-        ' 10:20:304".
-        gupdchk(0) = dtToday.ToString("yyyy/MM/dd HH:mm:ss") & dtToday.Millisecond
-        ' The 20th character is the first digit of the unpadded millisecond count, so 7 ms and 700
-        ' ms both end in 7. Do not read it as tenths of a second.
+        ' 2024/03/15 10:20:30 with 45 ms gives "2024/03/15 10:20:30045", cut to "2024/03/15
+        ' 10:20:300".
+        gupdchk(0) = dtToday.ToString("yyyy/MM/dd HH:mm:ss") & dtToday.Millisecond.ToString("000")
+        ' The 20th character is the first digit of the millisecond count padded to 3 digits, so 7 ms
+        ' ends in 0 and 700 ms in 7. It is the tenths of a second.
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         'UPDATE
@@ -477,9 +477,9 @@ Partial Public Class J07031画
         'ＤＢ更新時の排他の為、Data_Update()開始時に更新チェック用フィールドに
         '現在日時を設定する
         Dim dtToday As DateTime = DateTime.Now()
-        ' This is the same 20-character stamp as in the other overload, including the unpadded
+        ' This is the same 20-character stamp as in the other overload, including the padded
         ' millisecond digit. If the format changes, keep both overloads in step.
-        gupdchk(0) = dtToday.ToString("yyyy/MM/dd HH:mm:ss") & dtToday.Millisecond
+        gupdchk(0) = dtToday.ToString("yyyy/MM/dd HH:mm:ss") & dtToday.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         'UPDATE

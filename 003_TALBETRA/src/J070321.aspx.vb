@@ -415,8 +415,8 @@ Partial Public Class J070321画
         Dim updti As DateTime = DateTime.Now
 
         ' The new stamp is the 19-character date-time plus the first digit of the millisecond
-        ' count. For example, 5 ms and 523 ms both end in "5".
-        gupdchk(0) = updti.ToString("yyyy/MM/dd HH:mm:ss") & updti.Millisecond
+        ' count padded to 3 digits. For example, 5 ms ends in "0" and 523 ms in "5".
+        gupdchk(0) = updti.ToString("yyyy/MM/dd HH:mm:ss") & updti.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try
@@ -470,8 +470,8 @@ Partial Public Class J070321画
         Dim updti As DateTime = DateTime.Now
 
         ' Same stamp rule as the single-connection save: 19 characters plus the first millisecond
-        ' digit.
-        gupdchk(0) = updti.ToString("yyyy/MM/dd HH:mm:ss") & updti.Millisecond
+        ' digit of the 3-digit padded value.
+        gupdchk(0) = updti.ToString("yyyy/MM/dd HH:mm:ss") & updti.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
 

@@ -113,10 +113,10 @@ Partial Public Class J070321F画
 
         Dim dtTime As DateTime = DateTime.Now
         ' The stamp is the 19-character "yyyy/MM/dd HH:mm:ss" text plus the millisecond digits,
-        ' which are not zero-padded. Cutting it to 20 characters keeps only the first of those
-        ' digits, so 5 ms and 512 ms both end in "5". The millisecond part always has at least one
+        ' which are zero-padded to 3. Cutting it to 20 characters keeps only the first of those
+        ' digits, so 5 ms ends in "0" and 512 ms in "5". The millisecond part always has at least one
         ' digit, so the string is never shorter than 20 and Substring cannot throw.
-        gupdchk(0) = dtTime.ToString("yyyy/MM/dd HH:mm:ss") & dtTime.Millisecond
+        gupdchk(0) = dtTime.ToString("yyyy/MM/dd HH:mm:ss") & dtTime.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
         Try
             'DB接続
@@ -188,7 +188,7 @@ Partial Public Class J070321F画
         Dim MethodName As String = System.Reflection.MethodBase.GetCurrentMethod().Name
 
         Dim dtTime As DateTime = DateTime.Now
-        gupdchk(0) = dtTime.ToString("yyyy/MM/dd HH:mm:ss") & dtTime.Millisecond
+        gupdchk(0) = dtTime.ToString("yyyy/MM/dd HH:mm:ss") & dtTime.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
         Try
 

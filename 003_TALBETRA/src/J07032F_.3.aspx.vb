@@ -175,11 +175,11 @@ Partial Public Class J07032F画
         'ﾃﾞｰﾀ更新時の排他制御用
         Dim dt As DateTime
         dt = DateTime.Now
-        ' The stamp is "yyyy/MM/dd HH:mm:ss" (19 characters) followed by the unpadded millisecond,
+        ' The stamp is "yyyy/MM/dd HH:mm:ss" (19 characters) followed by the millisecond padded to 3 digits,
         ' so it always has at least 20 characters and the cut below cannot fail. For example, a
-        ' time of 14:03:07 with millisecond 45 gives "…14:03:0745", which is cut to "…14:03:074".
-        ' Only the first millisecond digit survives.
-        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond
+        ' time of 14:03:07 with millisecond 45 gives "…14:03:07045", which is cut to "…14:03:070".
+        ' Only the tenths digit survives.
+        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
 
@@ -245,7 +245,7 @@ Partial Public Class J07032F画
         Dim dt As DateTime
         dt = DateTime.Now
         ' This uses the same 20-character stamp rule as the version that opens its own connection.
-        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond
+        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
 

@@ -388,10 +388,10 @@ Partial Public Class J07032画
         Dim dtToday2 As DateTime = DateTime.Now
         ' In .NET format strings, "/" and ":" are the culture's date and time separators. With
         ' one-character separators, "yyyy/MM/dd HH:mm:ss" is 19 characters. Millisecond is
-        ' appended without padding, and Substring(0, 20) keeps only its first digit: 123 ms gives
-        ' "1", and both 7 ms and 70 ms give "7". The string is never shorter than 20 characters,
+        ' appended padded to 3 digits, and Substring(0, 20) keeps only its first digit: 123 ms gives
+        ' "1", and both 7 ms and 70 ms give "0". The string is never shorter than 20 characters,
         ' so the Substring call cannot run past the end.
-        gupdchk(0) = dtToday2.ToString("yyyy/MM/dd HH:mm:ss") & dtToday2.Millisecond
+        gupdchk(0) = dtToday2.ToString("yyyy/MM/dd HH:mm:ss") & dtToday2.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
         Try
             db.Connect("kokuho", "kokuho", "<password>", -1)         'DB接続
@@ -437,7 +437,7 @@ Partial Public Class J07032画
         Dim fn_name As String = System.Reflection.MethodBase.GetCurrentMethod().Name
 
         Dim dtToday2 As DateTime = DateTime.Now
-        gupdchk(0) = dtToday2.ToString("yyyy/MM/dd HH:mm:ss") & dtToday2.Millisecond
+        gupdchk(0) = dtToday2.ToString("yyyy/MM/dd HH:mm:ss") & dtToday2.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
         Try
 

@@ -106,10 +106,10 @@ Partial Public Class J07033F画
         Dim dtNow As DateTime = DateTime.Now
         ' gupdchk must already hold at least three elements. This line runs before the Try, so
         ' Nothing or a shorter array throws to the caller instead of reaching JMsgBox.
-        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & CStr(dtNow.Millisecond)
-        ' The stamp is 19 characters of date and time plus the unpadded millisecond count, so it
+        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond.ToString("000")
+        ' The stamp is 19 characters of date and time plus the millisecond count padded to 3 digits, so it
         ' is always at least 20 long and Substring cannot throw. Cutting at 20 keeps only the
-        ' leading millisecond digit: 457 ms ends in ss4, and 7 ms ends in ss7. The "/" in the
+        ' leading millisecond digit: 457 ms ends in ss4, and 7 ms ends in ss0. The "/" in the
         ' format is the current culture's date separator, so the 19-character part holds only for
         ' one-character separators.
         gupdchk(0) = gupdchk(0).Substring(0, 20)
@@ -164,7 +164,7 @@ Partial Public Class J07033F画
         Dim sqlstr As String = ""
         Dim progname As String = System.Reflection.MethodBase.GetCurrentMethod().Name
         Dim dtNow As DateTime = DateTime.Now
-        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & CStr(dtNow.Millisecond)
+        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
         Try
             '------------------------

@@ -389,11 +389,11 @@ Partial Public Class J07033画
 
         '更新チェック用日時設定（クライアント側）
         gupddt = DateTime.Now
-        ' The stamp is the 19-character text "yyyy/MM/dd HH:mm:ss" plus the milliseconds without
-        ' zero padding, then cut to 20 characters. So only the first millisecond digit survives: 7
-        ' ms and 700 ms both add "7", and 123 ms adds "1". The cut cannot fail, because at least
+        ' The stamp is the 19-character text "yyyy/MM/dd HH:mm:ss" plus the milliseconds with
+        ' zero padding to 3 digits, then cut to 20 characters. So only the tenths digit survives: 7
+        ' ms adds "0", 700 ms adds "7", and 123 ms adds "1". The cut cannot fail, because at least
         ' one digit always follows the first 19 characters.
-        gupdchk(0) = gupddt.ToString("yyyy/MM/dd HH:mm:ss") & gupddt.Millisecond
+        gupdchk(0) = gupddt.ToString("yyyy/MM/dd HH:mm:ss") & gupddt.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20) '20バイトまで出力（クライアント側用）
 
         Try
@@ -456,8 +456,8 @@ Partial Public Class J07033画
         '更新チェック用日時設定（クライアント側）
         gupddt = DateTime.Now
         ' The stamp is built the same way as in the overload above: 19 characters of date and time
-        ' plus the first digit of the unpadded milliseconds.
-        gupdchk(0) = gupddt.ToString("yyyy/MM/dd HH:mm:ss") & gupddt.Millisecond
+        ' plus the first digit of the millisecond padded to 3 digits.
+        gupdchk(0) = gupddt.ToString("yyyy/MM/dd HH:mm:ss") & gupddt.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20) '20バイトまで出力（クライアント側用）
 
         Try

@@ -109,9 +109,9 @@ Partial Public Class J07034F画
 
         Dim dt As DateTime = DateTime.Now
 
-        ' "yyyy/MM/dd HH:mm:ss" gives 19 characters, and the millisecond digits follow it. With 7
-        ' ms the 20th character is "7"; with 123 ms it is "1".
-        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond
+        ' "yyyy/MM/dd HH:mm:ss" gives 19 characters, and the 3-digit padded millisecond follows. With 7
+        ' ms the 20th character is "0"; with 123 ms it is "1".
+        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond.ToString("000")
         ' The millisecond always adds at least one digit, so the string has at least 20 characters
         ' and Substring cannot fail.
         gupdchk(0) = gupdchk(0).Substring(0, 20)
@@ -185,7 +185,7 @@ Partial Public Class J07034F画
 
         Dim dt As DateTime = DateTime.Now
 
-        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond
+        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

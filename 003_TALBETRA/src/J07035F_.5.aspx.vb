@@ -96,11 +96,11 @@ Partial Public Class J07035F画
 
         ''更新チェック項目編集//
         Dim dtToday As Date = Date.Now
-        ' The stamp is the 19-character "yyyy/MM/dd HH:mm:ss" text plus the unpadded millisecond
-        ' count, cut to 20 characters. Only the first millisecond digit survives, so 5, 50 and 500
-        ' ms all end in "5", and 0 ms ends in "0". The millisecond part always adds at least one
+        ' The stamp is the 19-character "yyyy/MM/dd HH:mm:ss" text plus the 3-digit padded millisecond
+        ' count, cut to 20 characters. Only the first millisecond digit survives, so 5 and 50 ms end
+        ' in "0" like 0 ms, and 500 ms ends in "5". The millisecond part always adds at least one
         ' digit, so Substring(0, 20) never runs past the end.
-        gupdchk(0) = dtToday.ToString("yyyy/MM/dd HH:mm:ss") & dtToday.Millisecond
+        gupdchk(0) = dtToday.ToString("yyyy/MM/dd HH:mm:ss") & dtToday.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try
@@ -168,8 +168,8 @@ Partial Public Class J07035F画
         ''更新チェック項目編集//
         Dim dtToday As Date = Date.Now
         ' Same 20-character stamp rule as the connecting Data_Update: the seconds text plus the
-        ' first digit of the unpadded millisecond count.
-        gupdchk(0) = dtToday.ToString("yyyy/MM/dd HH:mm:ss") & dtToday.Millisecond
+        ' first digit of the millisecond count padded to 3 digits.
+        gupdchk(0) = dtToday.ToString("yyyy/MM/dd HH:mm:ss") & dtToday.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

@@ -399,11 +399,11 @@ Partial Public Class J07035画
         Dim dt As DateTime
         Dim r As Boolean = False
 
-        ' The format gives 19 characters, and the millisecond digits follow. Substring(0, 20)
-        ' keeps only the first of those digits. For example, 789 ms keeps "7", and both 5 ms and
-        ' 500 ms keep "5". The length is always at least 20, so Substring cannot throw.
+        ' The format gives 19 characters, and the millisecond follows, padded to 3 digits. Substring(0, 20)
+        ' keeps only the first of those digits. For example, 789 ms keeps "7", 5 ms keeps "0" and
+        ' 500 ms keeps "5". The length is always at least 20, so Substring cannot throw.
         dt = DateTime.Now
-        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond
+        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try
@@ -477,9 +477,9 @@ Partial Public Class J07035画
         Dim dt As DateTime
 
         ' The stamp is built the same way as in the other overload: 19 characters plus the first
-        ' millisecond digit.
+        ' digit of the millisecond padded to 3 digits.
         dt = DateTime.Now
-        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond
+        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
         Try
             '対象年月の給付費算定レコードの更新

@@ -102,10 +102,10 @@ Partial Public Class J07036F画 : Inherits System.Web.UI.Page
         Dim bOpen As Boolean = False
         '更新用日付項目のセッティング.
         Dim dUpdChk As Date = System.DateTime.Now
-        ' The stamp is 19 characters plus the millisecond value with no padding. Substring(0, 20)
-        ' keeps only its first digit, so 7 ms and 734 ms both give "7". At least one digit is
+        ' The stamp is 19 characters plus the millisecond value padded to 3 digits. Substring(0, 20)
+        ' keeps only its first digit, so 7 ms gives "0" and 734 ms gives "7". At least one digit is
         ' always appended, so the Substring never runs short.
-        gupdchk(0) = dUpdChk.ToString("yyyy/MM/dd HH:mm:ss") & dUpdChk.Millisecond
+        gupdchk(0) = dUpdChk.ToString("yyyy/MM/dd HH:mm:ss") & dUpdChk.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)                'UPDCHK
         Data_Update = False
         Try
@@ -158,7 +158,7 @@ Partial Public Class J07036F画 : Inherits System.Web.UI.Page
         Dim MethodName As String = System.Reflection.MethodBase.GetCurrentMethod().Name
         '更新用日付項目のセッティング.
         Dim dUpdChk As Date = System.DateTime.Now
-        gupdchk(0) = dUpdChk.ToString("yyyy/MM/dd HH:mm:ss") & dUpdChk.Millisecond
+        gupdchk(0) = dUpdChk.ToString("yyyy/MM/dd HH:mm:ss") & dUpdChk.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)                'UPDCHK
         Try
             sSql = Sql_Update_Set_01()

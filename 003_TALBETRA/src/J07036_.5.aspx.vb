@@ -386,11 +386,11 @@ Partial Public Class J07036画
 
         '更新前処理
         Dim YYYYMMDDHHMISS As Date = DateTime.Now
-        ' "yyyy/MM/dd HH:mm:ss" is 19 characters, and Millisecond is added without padding.
+        ' "yyyy/MM/dd HH:mm:ss" is 19 characters, and Millisecond is added padded to 3 digits.
         ' Substring(0, 20) keeps the first millisecond digit only: 345 ms adds "3" and 7 ms adds
-        ' "7". The string always has at least 20 characters, so Substring cannot run short. This
+        ' "0". The string always has at least 20 characters, so Substring cannot run short. This
         ' assignment runs before Try, so a missing gupdchk array fails outside the error handling.
-        gupdchk(0) = YYYYMMDDHHMISS.ToString("yyyy/MM/dd HH:mm:ss") & YYYYMMDDHHMISS.Millisecond
+        gupdchk(0) = YYYYMMDDHHMISS.ToString("yyyy/MM/dd HH:mm:ss") & YYYYMMDDHHMISS.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try
@@ -451,7 +451,7 @@ Partial Public Class J07036画
 
         '更新前処理
         Dim YYYYMMDDHHMISS As Date = DateTime.Now
-        gupdchk(0) = YYYYMMDDHHMISS.ToString("yyyy/MM/dd HH:mm:ss") & YYYYMMDDHHMISS.Millisecond
+        gupdchk(0) = YYYYMMDDHHMISS.ToString("yyyy/MM/dd HH:mm:ss") & YYYYMMDDHHMISS.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
         Try
 

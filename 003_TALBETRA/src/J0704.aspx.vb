@@ -110,11 +110,11 @@ Partial Public Class J070411F画
         '---------------------------------------------------------------------------------------
         Dim upddate As Date = Date.Now()
         ' The stamp is the 19-character "yyyy/MM/dd HH:mm:ss" text followed by the millisecond
-        ' count without zero padding, cut to 20 characters. Only the leading digit of the
-        ' milliseconds survives: for 7 ms and for 734 ms the 20th character is "7" in both cases.
+        ' count padded to 3 digits, cut to 20 characters. Only the leading digit of the
+        ' milliseconds survives: for 7 ms the 20th character is "0" and for 734 ms it is "7".
         ' Millisecond always adds at least one digit, so Substring(0, 20) cannot run short.
         ' gupdchk must already hold at least three elements before this runs.
-        gupdchk(0) = upddate.ToString("yyyy/MM/dd HH:mm:ss") & upddate.Millisecond
+        gupdchk(0) = upddate.ToString("yyyy/MM/dd HH:mm:ss") & upddate.Millisecond.ToString("000")
         ' This overwrites gupdchk(0) before the Try, so it is changed even when the save later
         ' fails.
         gupdchk(0) = gupdchk(0).Substring(0, 20)
@@ -168,7 +168,7 @@ Partial Public Class J070411F画
         Dim strMethodName As String = System.Reflection.MethodInfo.GetCurrentMethod().Name
         '----------------------------------------------------------------------
         Dim upddate As Date = Date.Now()
-        gupdchk(0) = upddate.ToString("yyyy/MM/dd HH:mm:ss") & upddate.Millisecond
+        gupdchk(0) = upddate.ToString("yyyy/MM/dd HH:mm:ss") & upddate.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
         '----------------------------------------------------------------------
 

@@ -446,11 +446,11 @@ Partial Public Class J070411画
         Dim ret As Boolean = False
         Dim dtim As DateTime = DateTime.Now
 
-        ' The stamp is "yyyy/MM/dd HH:mm:ss" (19 characters) followed by the unpadded millisecond
-        ' count. Cutting it to 20 characters keeps only the first digit of that count, so 7 ms, 70
-        ' ms and 700 ms all produce the same stamp. This writes index 0 of gupdchk, which must
+        ' The stamp is "yyyy/MM/dd HH:mm:ss" (19 characters) followed by the millisecond
+        ' count padded to 3 digits. Cutting it to 20 characters keeps its first digit, so 7 ms, 70
+        ' ms and 0 ms all produce the same stamp. This writes index 0 of gupdchk, which must
         ' already hold at least two elements.
-        gupdchk(0) = dtim.ToString("yyyy/MM/dd HH:mm:ss") & dtim.Millisecond
+        gupdchk(0) = dtim.ToString("yyyy/MM/dd HH:mm:ss") & dtim.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try
@@ -512,7 +512,7 @@ Partial Public Class J070411画
         Dim strMethod As String = System.Reflection.MethodBase.GetCurrentMethod().Name
         Dim dtim As DateTime = DateTime.Now
 
-        gupdchk(0) = dtim.ToString("yyyy/MM/dd HH:mm:ss") & dtim.Millisecond
+        gupdchk(0) = dtim.ToString("yyyy/MM/dd HH:mm:ss") & dtim.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

@@ -93,7 +93,7 @@ Partial Public Class J07041F画
         Dim blnRet As Boolean = False
         Dim dtDate As DateTime = DateTime.Now
         'UPDCHK保存
-        gupdchk(0) = dtDate.ToString("yyyy/MM/dd HH:mm:ss") & dtDate.Millisecond
+        gupdchk(0) = dtDate.ToString("yyyy/MM/dd HH:mm:ss") & dtDate.Millisecond.ToString("000")
         'yyyy/MM/dd HH:mm:ss.ms -> yyyy/MM/dd HH:mm:ss.m で保存
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
@@ -151,7 +151,7 @@ Partial Public Class J07041F画
         Dim Message As String = System.Reflection.MethodBase.GetCurrentMethod.Name
         Dim dtDate As DateTime = DateTime.Now
         'UPDCHK保存
-        gupdchk(0) = dtDate.ToString("yyyy/MM/dd HH:mm:ss") & dtDate.Millisecond
+        gupdchk(0) = dtDate.ToString("yyyy/MM/dd HH:mm:ss") & dtDate.Millisecond.ToString("000")
         'yyyy/MM/dd HH:mm:ss.ms -> yyyy/MM/dd HH:mm:ss.m で保存
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 

@@ -415,10 +415,10 @@ Partial Public Class J07041画
 
         systime = System.DateTime.Now
         ' The date and time part is 19 characters when the current culture's separators are single
-        ' characters. The milliseconds are appended without padding, and cutting to 20 keeps only
-        ' their first digit, so 734 ms and 7 ms both end in "7". At least one digit is always
+        ' characters. The milliseconds are padded to 3 digits, and cutting to 20 keeps only
+        ' their first digit, so 734 ms ends in "7" and 7 ms in "0". At least one digit is always
         ' appended, so Substring never runs short.
-        gupdchk(0) = systime.ToString("yyyy/MM/dd HH:mm:ss") & systime.Millisecond
+        gupdchk(0) = systime.ToString("yyyy/MM/dd HH:mm:ss") & systime.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try
@@ -468,7 +468,7 @@ Partial Public Class J07041画
         Dim systime As DateTime
 
         systime = System.DateTime.Now
-        gupdchk(0) = systime.ToString("yyyy/MM/dd HH:mm:ss") & systime.Millisecond
+        gupdchk(0) = systime.ToString("yyyy/MM/dd HH:mm:ss") & systime.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

@@ -100,9 +100,9 @@ Partial Public Class J07043F画
         Dim datTemp As Date = DateTime.Now 'システム時刻
         ' The date-time part is always 19 characters and at least one millisecond digit follows,
         ' so the cut below never runs short.
-        gupdchk(0) = datTemp.ToString("yyyy/MM/dd HH:mm:ss") & datTemp.Millisecond
+        gupdchk(0) = datTemp.ToString("yyyy/MM/dd HH:mm:ss") & datTemp.Millisecond.ToString("000")
         ' Keeps 20 characters, which is the date-time plus the first digit of the millisecond
-        ' count written without padding; 457 ms keeps "4".
+        ' count padded to 3 digits; 457 ms keeps "4".
         gupdchk(0) = gupdchk(0).Substring(0, 20)
         Try
             db.Connect("kokuho", "kokuho", "kokuho", -1)
@@ -148,7 +148,7 @@ Partial Public Class J07043F画
         Dim result As Boolean = False
         Dim strMsgName As String = Reflection.MethodBase.GetCurrentMethod().Name
         Dim datTemp As Date = DateTime.Now 'システム時刻
-        gupdchk(0) = datTemp.ToString("yyyy/MM/dd HH:mm:ss") & datTemp.Millisecond
+        gupdchk(0) = datTemp.ToString("yyyy/MM/dd HH:mm:ss") & datTemp.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
         Try
             strSQL = Sql_Update_Set_01()

@@ -422,10 +422,10 @@ Partial Public Class J07043画
         ' gupdchk must already hold at least two elements from Session("UpdChk"). If the session
         ' has none, gupdchk is Nothing and this line throws before the Try, so no message box is
         ' shown.
-        gupdchk(0) = upddate.ToString("yyyy/MM/dd HH:mm:ss") & upddate.Millisecond
-        ' The stamp is 19 characters of date and time plus the unpadded millisecond (one to three
-        ' digits). Cutting to 20 therefore keeps only the first millisecond digit: 456 ms and 45
-        ' ms both keep "4", and 7 ms keeps "7". The string is never shorter than 20, so the cut
+        gupdchk(0) = upddate.ToString("yyyy/MM/dd HH:mm:ss") & upddate.Millisecond.ToString("000")
+        ' The stamp is 19 characters of date and time plus the millisecond padded to three
+        ' digits. Cutting to 20 therefore keeps only the first millisecond digit: 456 ms keeps "4",
+        ' and 45 ms and 7 ms keep "0". The string is never shorter than 20, so the cut
         ' cannot fail.
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
@@ -493,7 +493,7 @@ Partial Public Class J07043画
 
         ' 更新チェックデータ
         upddate = DateTime.Now
-        gupdchk(0) = upddate.ToString("yyyy/MM/dd HH:mm:ss") & upddate.Millisecond
+        gupdchk(0) = upddate.ToString("yyyy/MM/dd HH:mm:ss") & upddate.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

@@ -147,11 +147,11 @@ Partial Public Class J07045F画
         'データセットの日付を更新日付として設定する（後で時刻をセット）
         Dim dtNOW As Date = DateTime.Now
 
-        ' The stamp is the 19-character "yyyy/MM/dd HH:mm:ss" text followed by the unpadded
+        ' The stamp is the 19-character "yyyy/MM/dd HH:mm:ss" text followed by the 3-digit padded
         ' millisecond count, so it is always at least 20 characters long and the cut below never
         ' fails. At 12:34:56.789 the text ends in ":56789" and is cut back to ":567", keeping only
-        ' the first millisecond digit; 5 ms and 500 ms both leave a trailing "5".
-        gupdchk(0) = dtNOW.ToString("yyyy/MM/dd HH:mm:ss") & dtNOW.Millisecond.ToString
+        ' the first millisecond digit; 5 ms leaves a trailing "0" and 500 ms a trailing "5".
+        gupdchk(0) = dtNOW.ToString("yyyy/MM/dd HH:mm:ss") & dtNOW.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try
@@ -220,7 +220,7 @@ Partial Public Class J07045F画
         Dim strメソッド名 As String = System.Reflection.MethodBase.GetCurrentMethod().Name
         'データセットの日付を更新日付として設定する（後で時刻をセット）
         Dim dtNOW As Date = DateTime.Now
-        gupdchk(0) = dtNOW.ToString("yyyy/MM/dd HH:mm:ss") & dtNOW.Millisecond.ToString
+        gupdchk(0) = dtNOW.ToString("yyyy/MM/dd HH:mm:ss") & dtNOW.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

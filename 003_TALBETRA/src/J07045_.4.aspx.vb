@@ -417,9 +417,9 @@ Partial Public Class J07045画
         dtnow = DateTime.Now
 
         ' The stamp is the 19-character "yyyy/MM/dd HH:mm:ss" text followed by the millisecond
-        ' with no zero padding. For 12:30:05.345 this gives "…12:30:05345". Millisecond always
+        ' padded to 3 digits. For 12:30:05.345 this gives "…12:30:05345". Millisecond always
         ' adds at least one digit, so the Substring(0, 20) on the next line never runs short.
-        gupdchk(0) = dtnow.ToString("yyyy/MM/dd HH:mm:ss") & dtnow.Millisecond
+        gupdchk(0) = dtnow.ToString("yyyy/MM/dd HH:mm:ss") & dtnow.Millisecond.ToString("000")
         ' Only the first digit of the millisecond is kept, so the stamp is always 20 characters.
         ' For millisecond 345 that digit is "3".
         gupdchk(0) = gupdchk(0).Substring(0, 20)
@@ -476,7 +476,7 @@ Partial Public Class J07045画
 
         Dim dtnow As DateTime
         dtnow = DateTime.Now
-        gupdchk(0) = dtnow.ToString("yyyy/MM/dd HH:mm:ss") & dtnow.Millisecond
+        gupdchk(0) = dtnow.ToString("yyyy/MM/dd HH:mm:ss") & dtnow.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

@@ -92,10 +92,10 @@ Partial Public Class J07046F画
         ' gupdchk(0) gets the new token before the Try. If the save fails, index 0 is already
         ' changed, while indexes 1 and 2 and Session keep the old values.
         Dim dtNow As Date = Date.Now    'システム日付取得
-        ' The token is "yyyy/MM/dd HH:mm:ss" (19 characters) plus the unpadded millisecond, cut to
-        ' 20 characters, so only the first millisecond digit survives: 7 ms and 745 ms both add
+        ' The token is "yyyy/MM/dd HH:mm:ss" (19 characters) plus the millisecond padded to 3 digits, cut to
+        ' 20 characters, so only the first millisecond digit survives: 7 ms adds "0" and 745 ms adds
         ' "7". The millisecond always has at least one digit, so the cut never runs short.
-        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond
+        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try
@@ -158,7 +158,7 @@ Partial Public Class J07046F画
         Dim strMsg As String = System.Reflection.MethodBase.GetCurrentMethod().Name  'メソッド名称取得()
 
         Dim dtNow As Date = Date.Now    'システム日付取得
-        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond
+        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

@@ -388,14 +388,14 @@ Partial Public Class J07046画
         Dim con As Boolean = False
         Dim rtn As Boolean = False
 
-        ' The stamp is the 19-character date and time plus the unpadded millisecond count. For
+        ' The stamp is the 19-character date and time plus the millisecond count padded to 3 digits. For
         ' example, 09:15:30 with 250 ms gives "2024/04/01 09:15:30250". The "/" and ":" follow the
         ' current culture's separators.
         Dim updtime As Date = DateTime.Now
-        gupdchk(0) = updtime.ToString("yyyy/MM/dd HH:mm:ss") & updtime.Millisecond
-        ' Keeping 20 characters leaves only the first digit of the millisecond count. With "/" and
+        gupdchk(0) = updtime.ToString("yyyy/MM/dd HH:mm:ss") & updtime.Millisecond.ToString("000")
+        ' Keeping 20 characters leaves only the tenths digit of the millisecond count. With "/" and
         ' ":" the text is always at least 20 long, so this cannot run short. For example, 250 ms
-        ' becomes "…09:15:302", and 7 ms and 700 ms both end in "7".
+        ' becomes "…09:15:302", 7 ms ends in "0" and 700 ms in "7".
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try
@@ -444,7 +444,7 @@ Partial Public Class J07046画
         Dim THIS_METHOD_NAME As String = System.Reflection.MethodBase.GetCurrentMethod().Name
 
         Dim updtime As Date = DateTime.Now
-        gupdchk(0) = updtime.ToString("yyyy/MM/dd HH:mm:ss") & updtime.Millisecond
+        gupdchk(0) = updtime.ToString("yyyy/MM/dd HH:mm:ss") & updtime.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

@@ -102,10 +102,10 @@ Partial Public Class J0801F画
         '更新チェック用項目設定
         Data_Update = False
         Dim d As Date = DateTime.Now
-        gupdchk(0) = d.ToString("yyyy/MM/dd HH:mm:ss") & d.Millisecond
-        ' The format gives 19 characters and the millisecond is appended unpadded, so cutting to
-        ' 20 keeps only its first digit: 456 ms ends the key in "4", and 7 ms and 700 ms both end
-        ' it in "7". The key is never shorter than 20 characters, so Substring never throws.
+        gupdchk(0) = d.ToString("yyyy/MM/dd HH:mm:ss") & d.Millisecond.ToString("000")
+        ' The format gives 19 characters and the millisecond is appended padded to 3 digits, so cutting to
+        ' 20 keeps only its first digit, the tenths: 456 ms ends the key in "4", 7 ms in "0" and 700 ms
+        ' in "7". The key is never shorter than 20 characters, so Substring never throws.
         gupdchk(0) = gupdchk(0).Substring(0, 20)            '共通更新チェックキー
 
         '---------------------------------------------------------------------------------------------------'
@@ -177,9 +177,9 @@ Partial Public Class J0801F画
 
         '更新チェック用項目設定
         Dim d As Date = DateTime.Now
-        gupdchk(0) = d.ToString("yyyy/MM/dd HH:mm:ss") & d.Millisecond
+        gupdchk(0) = d.ToString("yyyy/MM/dd HH:mm:ss") & d.Millisecond.ToString("000")
         ' Same key rule as the self-managed overload: 19 characters of date and time plus the
-        ' first digit of the unpadded millisecond.
+        ' first digit of the millisecond padded to 3 digits.
         gupdchk(0) = gupdchk(0).Substring(0, 20)            '共通更新チェックキー
 
         '---------------------------------------------------------------------------------------------------'

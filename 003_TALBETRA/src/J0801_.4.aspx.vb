@@ -405,11 +405,11 @@ Partial Public Class J0801画
         '更新チェック用キーにセット(yyyy/MM/dd HH:mm:ss fff )
         nw = DateTime.Now
         ' The stamp is the 19 characters of "yyyy/MM/dd HH:mm:ss" with the millisecond count
-        ' appended unpadded and with no space, then cut to 20 characters. Only the first digit of
+        ' appended padded to 3 digits and with no space, then cut to 20 characters. Only the first digit of
         ' the millisecond count survives. For example, 10:15:30 and 457 ms gives "…10:15:30457",
-        ' kept as "…10:15:304"; 7 ms keeps "…10:15:307". Millisecond always adds at least one
+        ' kept as "…10:15:304"; 7 ms keeps "…10:15:300". Millisecond always adds at least one
         ' digit, so the string is never shorter than 20 and Substring cannot fail.
-        gupdchk(0) = nw.ToString("yyyy/MM/dd HH:mm:ss") & nw.Millisecond
+        gupdchk(0) = nw.ToString("yyyy/MM/dd HH:mm:ss") & nw.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)                       'yyyy/MM/dd HH:mm:ss fff  （大文字のＨは２４時間単位）
 
         Try
@@ -476,9 +476,9 @@ Partial Public Class J0801画
         '更新チェック用キーにセット(yyyy/MM/dd HH:mm:ss fff )
         nw = DateTime.Now
         ' Same 20-character stamp as the other overload: the date and time to the second plus the
-        ' first digit of the millisecond count. It needs gupdchk loaded from Session with at least
+        ' first digit of the 3-digit millisecond count. It needs gupdchk loaded from Session with at least
         ' two elements.
-        gupdchk(0) = nw.ToString("yyyy/MM/dd HH:mm:ss") & nw.Millisecond
+        gupdchk(0) = nw.ToString("yyyy/MM/dd HH:mm:ss") & nw.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)                       'yyyy/MM/dd HH:mm:ss fff  （大文字のＨは２４時間単位）
 
         Try

@@ -110,10 +110,10 @@ Partial Public Class J08021FZ画
 
         Dim rtn As Boolean = False
         Dim dtDate As DateTime = DateTime.Now()
-        ' The stamp is a 19-character date-time string followed by the millisecond count without
-        ' zero padding, then cut to 20 characters. Only the first millisecond digit survives: 123
-        ' ms gives "1", while 7 ms and 700 ms both give "7".
-        gupdchk(0) = dtDate.ToString("yyyy/MM/dd HH:mm:ss") & dtDate.Millisecond
+        ' The stamp is a 19-character date-time string followed by the millisecond count with
+        ' padding to 3 digits, then cut to 20 characters. Only the tenths digit survives: 123
+        ' ms gives "1", 7 ms gives "0" and 700 ms gives "7".
+        gupdchk(0) = dtDate.ToString("yyyy/MM/dd HH:mm:ss") & dtDate.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try
@@ -183,7 +183,7 @@ Partial Public Class J08021FZ画
 
         '更新タイムスタンプ
         Dim dtDate As DateTime = DateTime.Now()
-        gupdchk(0) = dtDate.ToString("yyyy/MM/dd HH:mm:ss") & dtDate.Millisecond
+        gupdchk(0) = dtDate.ToString("yyyy/MM/dd HH:mm:ss") & dtDate.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

@@ -93,10 +93,10 @@ Partial Public Class J08021F画
 
         Dim dNow As DateTime = DateTime.Now
         ' gupdchk(0) is overwritten on every save attempt, including attempts that fail later.
-        gupdchk(0) = dNow.ToString("yyyy/MM/dd HH:mm:ss") & dNow.Millisecond        'システム時刻設定
+        gupdchk(0) = dNow.ToString("yyyy/MM/dd HH:mm:ss") & dNow.Millisecond.ToString("000")        'システム時刻設定
         ' The result is always 20 characters long. The date and time part is 19 characters, and
-        ' Millisecond adds at least one digit with no zero padding. Only the first of those digits
-        ' is kept, so 123 ms keeps "1" and 45 ms keeps "4".
+        ' Millisecond adds three digits with zero padding. Only the first of those digits
+        ' is kept, so 123 ms keeps "1" and 45 ms keeps "0".
         gupdchk(0) = gupdchk(0).Substring(0, 20)                                    'ミリ秒３桁目を切り捨て
 
         Try
@@ -147,7 +147,7 @@ Partial Public Class J08021F画
         Dim Method As String = System.Reflection.MethodBase.GetCurrentMethod().Name
 
         Dim dNow As DateTime = DateTime.Now
-        gupdchk(0) = dNow.ToString("yyyy/MM/dd HH:mm:ss") & dNow.Millisecond        'システム時刻設定
+        gupdchk(0) = dNow.ToString("yyyy/MM/dd HH:mm:ss") & dNow.Millisecond.ToString("000")        'システム時刻設定
         gupdchk(0) = gupdchk(0).Substring(0, 20)                                    'ミリ秒３桁目を切り捨て
 
         Try

@@ -378,11 +378,11 @@ Partial Public Class J08021画
         'データ更新チェック
 
         Dim buff As DateTime = DateTime.Now
-        ' "yyyy/MM/dd HH:mm:ss" is 19 characters, and the milliseconds are appended without
-        ' padding. The cut to 20 therefore keeps only their first digit: 7 ms gives "7", while 45
-        ' ms and 450 ms both give "4". The string is never shorter than 20, so Substring cannot
+        ' "yyyy/MM/dd HH:mm:ss" is 19 characters, and the milliseconds are appended padded
+        ' to 3 digits. The cut to 20 therefore keeps only their first digit: 7 ms gives "0", 45
+        ' ms gives "0" and 450 ms gives "4". The string is never shorter than 20, so Substring cannot
         ' fail. "/" and ":" follow the current culture's separators.
-        gupdchk(0) = buff.ToString("yyyy/MM/dd HH:mm:ss") & buff.Millisecond
+        gupdchk(0) = buff.ToString("yyyy/MM/dd HH:mm:ss") & buff.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try
@@ -439,7 +439,7 @@ Partial Public Class J08021画
 
         'データ更新チェック
         Dim buff As DateTime = DateTime.Now
-        gupdchk(0) = buff.ToString("yyyy/MM/dd HH:mm:ss") & buff.Millisecond
+        gupdchk(0) = buff.ToString("yyyy/MM/dd HH:mm:ss") & buff.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

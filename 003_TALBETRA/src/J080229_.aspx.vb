@@ -408,9 +408,9 @@ Partial Public Class J08022画
         ' parts come from the same instant. The stamp is written to element 0 before the Try and
         ' before Sql_Update_Set_01 builds the statement. gupdchk must already hold at least two
         ' elements, or this line throws outside the Try.
-        gupdchk(0) = dtNowTime.ToString("yyyy/MM/dd HH:mm:ss") & dtNowTime.Millisecond
+        gupdchk(0) = dtNowTime.ToString("yyyy/MM/dd HH:mm:ss") & dtNowTime.Millisecond.ToString("000")
         ' Keeps 20 characters: the 19 of "yyyy/MM/dd HH:mm:ss" plus the first digit of
-        ' Millisecond. Millisecond is not zero-padded, so 457 ms adds "4" and 45 ms also adds "4".
+        ' Millisecond padded to 3 digits, so 457 ms adds "4" and 45 ms adds "0".
         ' The string is always at least 20 characters long, so Substring cannot throw here.
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
@@ -471,7 +471,7 @@ Partial Public Class J08022画
         Dim methodName As String = System.Reflection.MethodBase.GetCurrentMethod().Name
 
         Dim dtNowTime As DateTime = DateTime.Now
-        gupdchk(0) = dtNowTime.ToString("yyyy/MM/dd HH:mm:ss") & dtNowTime.Millisecond
+        gupdchk(0) = dtNowTime.ToString("yyyy/MM/dd HH:mm:ss") & dtNowTime.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

@@ -108,12 +108,12 @@ Partial Public Class J08022F画
 
         ' 更新チェック用の更新前文字列を取得
         sttime = DateTime.Now
-        ' The pattern gives 19 characters, and the millisecond is appended without padding, which
-        ' adds 1 to 3 digits. The result is always at least 20 characters, so Substring never runs
-        ' short. With 789 ms the string is 22 characters and the cut keeps only "7"; 5 ms and 500
-        ' ms both end in "5". In a custom format, "/" and ":" are the culture's date and time
+        ' The pattern gives 19 characters, and the millisecond is appended padded to
+        ' 3 digits. The result is always at least 20 characters, so Substring never runs
+        ' short. With 789 ms the string is 22 characters and the cut keeps only "7"; 5 ms ends in "0" and 500
+        ' ms in "5". In a custom format, "/" and ":" are the culture's date and time
         ' separators.
-        gupdchk(0) = sttime.ToString("yyyy/MM/dd HH:mm:ss") & sttime.Millisecond
+        gupdchk(0) = sttime.ToString("yyyy/MM/dd HH:mm:ss") & sttime.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
         Try
             '     DB接続
@@ -171,7 +171,7 @@ Partial Public Class J08022F画
 
         ' 更新チェック用の更新前文字列を取得
         sttime = DateTime.Now
-        gupdchk(0) = sttime.ToString("yyyy/MM/dd HH:mm:ss") & sttime.Millisecond
+        gupdchk(0) = sttime.ToString("yyyy/MM/dd HH:mm:ss") & sttime.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
         Try
             ' 1:INSERTかUPDATEか

@@ -429,11 +429,11 @@ Partial Public Class J08031画
         Dim ret As Boolean = False
 
         Dim nowtime = System.DateTime.Now
-        ' The date-time part is 19 characters and the millisecond count adds one to three more.
+        ' The date-time part is 19 characters and the millisecond count adds three padded digits.
         ' Cutting at 20 keeps only the leading digit of the millisecond count. With 7 ms the 20th
-        ' character is "7"; with 450 ms it is "4". The string always has at least 20 characters,
+        ' character is "0"; with 450 ms it is "4". The string always has at least 20 characters,
         ' so Substring cannot fail.
-        gupdchk(0) = nowtime.ToString("yyyy/MM/dd HH:mm:ss") & nowtime.Millisecond
+        gupdchk(0) = nowtime.ToString("yyyy/MM/dd HH:mm:ss") & nowtime.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try
@@ -489,9 +489,9 @@ Partial Public Class J08031画
         Dim MethodName As String = System.Reflection.MethodBase.GetCurrentMethod().Name
 
         ' This is the same 20-character stamp as in the other overload: 19 characters of date-time
-        ' plus the leading digit of the millisecond count.
+        ' plus the leading digit of the millisecond count padded to 3 digits.
         Dim nowtime = System.DateTime.Now
-        gupdchk(0) = nowtime.ToString("yyyy/MM/dd HH:mm:ss") & nowtime.Millisecond
+        gupdchk(0) = nowtime.ToString("yyyy/MM/dd HH:mm:ss") & nowtime.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

@@ -110,10 +110,10 @@ Partial Public Class J08031F画
 
         Dim DATE1 As Date = Date.Now                            '更新日時
         ' Stamp written by this save: 19 characters of "yyyy/MM/dd HH:mm:ss" plus the Millisecond
-        ' digits with no padding, cut to 20. Only the leading millisecond digit survives, so 45 ms
-        ' gives "4" and 7 ms gives "7". Millisecond always adds at least one digit, so the string
+        ' padded to 3 digits, cut to 20. Only the leading millisecond digit survives, so 45 ms
+        ' and 7 ms give "0", 457 ms "4". Millisecond always adds at least one digit, so the string
         ' is never shorter than 20.
-        gupdchk(0) = DATE1.ToString("yyyy/MM/dd HH:mm:ss") & DATE1.Millisecond
+        gupdchk(0) = DATE1.ToString("yyyy/MM/dd HH:mm:ss") & DATE1.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try
@@ -188,7 +188,7 @@ Partial Public Class J08031F画
         Dim DATE1 As Date = Date.Now                            '更新日時
         ' Set before the Try, so slot 0 already holds the new stamp even when an update below
         ' fails.
-        gupdchk(0) = DATE1.ToString("yyyy/MM/dd HH:mm:ss") & DATE1.Millisecond
+        gupdchk(0) = DATE1.ToString("yyyy/MM/dd HH:mm:ss") & DATE1.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

@@ -95,10 +95,10 @@ Partial Public Class J08032F画
         Dim wstart_f As Boolean = False
         Dim dtToday As DateTime = DateTime.Now
 
-        ' The stamp is 19 characters of date and time followed by the millisecond count, cut to 20
-        ' characters. Only the first digit of the count is kept, so 123 ms and 1 ms both end in
-        ' "1".
-        gupdchk(0) = dtToday.ToString("yyyy/MM/dd HH:mm:ss") & dtToday.Millisecond
+        ' The stamp is 19 characters of date and time followed by the millisecond count padded to 3
+        ' digits, cut to 20 characters. Only the tenths digit is kept, so 123 ms ends in "1" and
+        ' 1 ms in "0".
+        gupdchk(0) = dtToday.ToString("yyyy/MM/dd HH:mm:ss") & dtToday.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try
@@ -161,7 +161,7 @@ Partial Public Class J08032F画
         Dim methodName As String = System.Reflection.MethodBase.GetCurrentMethod().Name
         Dim dtToday As DateTime = DateTime.Now
 
-        gupdchk(0) = dtToday.ToString("yyyy/MM/dd HH:mm:ss") & dtToday.Millisecond
+        gupdchk(0) = dtToday.ToString("yyyy/MM/dd HH:mm:ss") & dtToday.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

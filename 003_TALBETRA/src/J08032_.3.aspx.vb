@@ -395,11 +395,11 @@ Partial Public Class J08032画
         ' Precondition: Session("UpdChk") must already hold a String array of at least two
         ' elements. This line runs before the Try, so an error here is not caught by the handler
         ' below and no message box is shown.
-        gupdchk(0) = tToday.ToString("yyyy/MM/dd HH:mm:ss") & tToday.Millisecond
-        ' The stamp is "yyyy/MM/dd HH:mm:ss" (19 characters) followed by the unpadded millisecond,
+        gupdchk(0) = tToday.ToString("yyyy/MM/dd HH:mm:ss") & tToday.Millisecond.ToString("000")
+        ' The stamp is "yyyy/MM/dd HH:mm:ss" (19 characters) followed by the millisecond padded to 3 digits,
         ' then cut to 20 characters, so only the leading digit of the millisecond survives. At
-        ' 10:20:30.457 on 15 March 2021 this gives "2021/03/15 10:20:304", and a millisecond of 7
-        ' and one of 700 both end in "7". The "/" in the format is the current culture's date
+        ' 10:20:30.457 on 15 March 2021 this gives "2021/03/15 10:20:304", a millisecond of 7
+        ' gives "0" and one of 700 gives "7". The "/" in the format is the current culture's date
         ' separator. With a one-character separator the string always has at least 20 characters,
         ' so Substring does not run short.
         gupdchk(0) = gupdchk(0).Substring(0, 20)
@@ -459,7 +459,7 @@ Partial Public Class J08032画
 
         '日付取得
         Dim tToday As DateTime = DateTime.Now
-        gupdchk(0) = tToday.ToString("yyyy/MM/dd HH:mm:ss") & tToday.Millisecond
+        gupdchk(0) = tToday.ToString("yyyy/MM/dd HH:mm:ss") & tToday.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

@@ -115,11 +115,11 @@ Partial Public Class J0804F画
         Data_Update = False
 
         Dim dt As DateTime = DateTime.Now
-        ' The stamp is the 19-character date and time plus the millisecond without padding, cut to
-        ' 20 characters, so only the first digit of the millisecond is kept: 7 ms and 700 ms both
-        ' end in "7", and 45 ms ends in "4". At least one digit always follows, so Substring never
+        ' The stamp is the 19-character date and time plus the millisecond padded to 3 digits, cut to
+        ' 20 characters, so only the first digit of the millisecond is kept: 7 ms ends in "0", 700 ms
+        ' in "7", and 45 ms in "0". At least one digit always follows, so Substring never
         ' runs short.
-        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond
+        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
         Try
             objDb.Connect("kokuho", "kokuho", "<DB_PASSWORD>", -1)      'DB初期化
@@ -179,7 +179,7 @@ Partial Public Class J0804F画
         ' gupdchk(0) is replaced before the Try, so it changes even when the updates then fail.
         ' The session, however, is written only after both succeed.
         Dim dt As DateTime = DateTime.Now
-        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond
+        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

@@ -404,12 +404,12 @@ Partial Public Class J0804画
         Dim dtmNow As Date = Date.Now
 
         ' Stamp for this save, cut to 20 characters: "yyyy/MM/dd HH:mm:ss" gives 19 with
-        ' one-character separators, and Millisecond is appended unpadded as 1 to 3 digits. This
+        ' one-character separators, and Millisecond is appended padded to 3 digits. This
         ' runs before the Try, so Session("UpdChk") must already hold an array of at least two
         ' strings, or the error leaves this method uncaught.
-        gupdchk(0) = dtmNow.ToString("yyyy/MM/dd HH:mm:ss") & dtmNow.Millisecond
-        ' Only the first digit of the milliseconds survives the cut: 7 ms and 700 ms both end in
-        ' "7", and 45 ms ends in "4", so two saves within the same second can carry the same
+        gupdchk(0) = dtmNow.ToString("yyyy/MM/dd HH:mm:ss") & dtmNow.Millisecond.ToString("000")
+        ' Only the first digit of the padded milliseconds survives the cut: 7 ms and 45 ms both end in
+        ' "0", and 700 ms ends in "7", so two saves within the same tenth of a second can carry the same
         ' stamp.
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
@@ -467,7 +467,7 @@ Partial Public Class J0804画
 
         ' Same 20-character stamp as in Data_Update(); it is set before the Try, so a missing or
         ' short UpdChk array fails here without being logged.
-        gupdchk(0) = dtmNow.ToString("yyyy/MM/dd HH:mm:ss") & dtmNow.Millisecond
+        gupdchk(0) = dtmNow.ToString("yyyy/MM/dd HH:mm:ss") & dtmNow.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

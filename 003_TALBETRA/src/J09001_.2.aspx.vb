@@ -310,10 +310,10 @@ Partial Public Class J09001画
 
         Dim dt As DateTime
         dt = DateTime.Now
-        ' The stamp is 19 characters of date and time plus the unpadded millisecond. Cutting to 20
-        ' keeps only the first millisecond digit, so 457 ms gives "4", and 7 ms and 700 ms both
+        ' The stamp is 19 characters of date and time plus the millisecond padded to 3 digits. Cutting to 20
+        ' keeps only the tenths digit, so 457 ms gives "4", 7 ms gives "0" and 700 ms
         ' give "7".
-        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond
+        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try
@@ -369,9 +369,9 @@ Partial Public Class J09001画
 
         Dim dt As DateTime
         dt = DateTime.Now
-        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond
+        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond.ToString("000")
         ' The new stamp is built the same way as in the other overload: 19 characters plus the
-        ' first millisecond digit.
+        ' first digit of the millisecond padded to 3 digits.
         gupdchk(0) = gupdchk(0).Substring(0, 20)
         Try
 

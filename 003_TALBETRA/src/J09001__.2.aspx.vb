@@ -276,10 +276,10 @@ Public Class J09001公画
         ''更新時間
         Dim datNow As DateTime = DateTime.Now
         ' The stamp is the time to the second (19 characters) followed by the millisecond count
-        ' without padding. Cutting to 20 characters keeps only the first digit of that count.
-        ' Example: "yyyy/MM/dd 12:34:56" with 789 ms gives "yyyy/MM/dd 12:34:567", and 5 ms and
-        ' 500 ms give the same stamp.
-        gupdchk(0) = datNow.ToString("yyyy/MM/dd HH:mm:ss") & datNow.Millisecond
+        ' padded to 3 digits. Cutting to 20 characters keeps only the first digit of that count.
+        ' Example: "yyyy/MM/dd 12:34:56" with 789 ms gives "yyyy/MM/dd 12:34:567", while 5 ms and
+        ' 500 ms give different stamps ("...:560" and "...:565").
+        gupdchk(0) = datNow.ToString("yyyy/MM/dd HH:mm:ss") & datNow.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
         Try
 

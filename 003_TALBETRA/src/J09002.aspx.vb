@@ -255,10 +255,10 @@ Public Class J09002画
 
         Dim dt = DateTime.Now
         ' This is the new lock token. "yyyy/MM/dd HH:mm:ss" is 19 characters and the millisecond
-        ' is appended without padding, so Substring(0, 20) keeps only its first digit. For
+        ' is padded to 3 digits, so Substring(0, 20) keeps only its first digit. For
         ' example, seconds ":30" plus 123 become ":30123", which is cut to ":301". The millisecond
         ' always adds at least one digit, so the cut never runs short.
-        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond
+        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         'データ更新
@@ -309,7 +309,7 @@ Public Class J09002画
         Dim msg As String = System.Reflection.MethodBase.GetCurrentMethod().Name
 
         Dim dt = DateTime.Now
-        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond
+        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
         'データ更新
 

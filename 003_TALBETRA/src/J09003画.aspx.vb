@@ -128,7 +128,7 @@ Public Class J09003画
     ''' <summary>画面の値を書き戻す。UPDCHK が読んだときのままの行だけを更新し、0 行なら他のユーザが先に登録した</summary>
     Private Sub Data_Update(ByVal db As OdbcDbIf)
         Dim dtNow As DateTime = DateTime.Now
-        gupdchk(0) = (dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond).Substring(0, 20)
+        gupdchk(0) = (dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond.ToString("000")).Substring(0, 20)
         Dim 値 As New List(Of Object)(項目.Select(Function(f) CObj(Decimal.Parse(欄(f).Text))))
         値.Add(gupdchk(0))
         Dim sql As String = "WITH u AS (UPDATE " & 表 & " SET " & String.Join(", ", 項目.Select(Function(f) f & " = ?")) & ", UPDCHK = ?" &

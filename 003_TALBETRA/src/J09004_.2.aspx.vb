@@ -208,10 +208,10 @@ Public Class J09004画
         '更新チェック
         Dim udt As DateTime = System.DateTime.Now
 
-        ' The 19-character stamp gets the unpadded millisecond appended and is cut to 20
-        ' characters, so only the millisecond's first digit stays: 457 ms and 45 ms both end in
-        ' "4". The string is always at least 20 characters long, so Substring cannot fail.
-        gupdchk(0) = udt.ToString("yyyy/MM/dd HH:mm:ss") & udt.Millisecond
+        ' The 19-character stamp gets the millisecond appended padded to 3 digits and is cut to 20
+        ' characters, so only the millisecond's first digit stays: 457 ms ends in "4" and 45 ms in
+        ' "0". The string is always at least 20 characters long, so Substring cannot fail.
+        gupdchk(0) = udt.ToString("yyyy/MM/dd HH:mm:ss") & udt.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try
@@ -256,7 +256,7 @@ Public Class J09004画
         '更新チェック
         Dim udt As DateTime = System.DateTime.Now
 
-        gupdchk(0) = udt.ToString("yyyy/MM/dd HH:mm:ss") & udt.Millisecond
+        gupdchk(0) = udt.ToString("yyyy/MM/dd HH:mm:ss") & udt.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

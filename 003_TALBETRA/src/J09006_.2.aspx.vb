@@ -211,10 +211,10 @@ Public Class J09006画
         Data_Update = False
 
         Dim dt As DateTime = DateTime.Now
-        ' The token is "yyyy/MM/dd HH:mm:ss" (19 characters) plus the millisecond digits, cut to
+        ' The token is "yyyy/MM/dd HH:mm:ss" (19 characters) plus the millisecond padded to 3 digits, cut to
         ' 20. So only the first millisecond digit is kept: 456 ms gives "...:ss4" and 7 ms gives
-        ' "...:ss7". The length is always exactly 20.
-        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond
+        ' "...:ss0". The length is always exactly 20.
+        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try
@@ -259,7 +259,7 @@ Public Class J09006画
         Dim mName As String = Reflection.MethodBase.GetCurrentMethod().Name
 
         Dim dt As DateTime = DateTime.Now
-        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond
+        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

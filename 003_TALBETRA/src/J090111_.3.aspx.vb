@@ -511,10 +511,10 @@ Partial Public Class J090111画
 
         '更新日時取得
         Dim dateTimeNow As System.DateTime = System.DateTime.Now
-        ' "yyyy/MM/dd HH:mm:ss" is 19 characters, and the milliseconds are appended without
-        ' padding. Cutting to 20 keeps only their first digit: 45 ms, 4 ms and 400 ms all end in
-        ' "4". Only values of 100 or more give true tenths of a second.
-        gupdchk(0) = dateTimeNow.ToString("yyyy/MM/dd HH:mm:ss") & dateTimeNow.Millisecond
+        ' "yyyy/MM/dd HH:mm:ss" is 19 characters, and the milliseconds are padded to 3 digits.
+        ' Cutting to 20 keeps only their first digit: 45 ms and 4 ms end in "0", 400 ms in
+        ' "4". That digit is the tenths of a second.
+        gupdchk(0) = dateTimeNow.ToString("yyyy/MM/dd HH:mm:ss") & dateTimeNow.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

@@ -245,11 +245,11 @@ Public Class J09011画
         Data_Update = False
 
         Dim dtmNOW As DateTime = DateTime.Now
-        ' The stamp is "yyyy/MM/dd HH:mm:ss" (19 characters) followed by the millisecond without
-        ' padding, then cut to 20 characters, so only the first millisecond digit survives. A time
-        ' of 10:15:30 with 123 ms ends in "10:15:301", and 7 ms and 700 ms both end in
+        ' The stamp is "yyyy/MM/dd HH:mm:ss" (19 characters) followed by the millisecond with zero
+        ' padding to 3 digits, then cut to 20 characters, so only the tenths digit survives. A time
+        ' of 10:15:30 with 123 ms ends in "10:15:301", 7 ms ends in "10:15:300" and 700 ms in
         ' "10:15:307".
-        gupdchk(0) = dtmNOW.ToString("yyyy/MM/dd HH:mm:ss") & dtmNOW.Millisecond
+        gupdchk(0) = dtmNOW.ToString("yyyy/MM/dd HH:mm:ss") & dtmNOW.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try
@@ -300,7 +300,7 @@ Public Class J09011画
         Dim msg As String = Reflection.MethodBase.GetCurrentMethod().Name
 
         Dim dtmNOW As DateTime = DateTime.Now
-        gupdchk(0) = dtmNOW.ToString("yyyy/MM/dd HH:mm:ss") & dtmNOW.Millisecond
+        gupdchk(0) = dtmNOW.ToString("yyyy/MM/dd HH:mm:ss") & dtmNOW.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
         Try
             strSQL = Sql_Update_Set_01()

@@ -395,11 +395,11 @@ Partial Public Class J090121画
 
         '更新チェック用ｼｽﾃﾑ日付の取得
         Dim SysDate As DateTime = DateTime.Now
-        ' The stamp is "yyyy/MM/dd HH:mm:ss" (19 characters) plus the millisecond count with no
-        ' padding, cut to 20 characters, so only the first digit of the milliseconds is kept. For
-        ' example, 45 ms gives "...:ss4" and 7 ms gives "...:ss7". The length is always at least
+        ' The stamp is "yyyy/MM/dd HH:mm:ss" (19 characters) plus the millisecond count padded to
+        ' 3 digits, cut to 20 characters, so only the first digit of the milliseconds is kept. For
+        ' example, 45 ms and 7 ms give "...:ss0". The length is always at least
         ' 20 because the millisecond count has at least one digit.
-        gupdchk(0) = SysDate.ToString("yyyy/MM/dd HH:mm:ss") & SysDate.Millisecond
+        gupdchk(0) = SysDate.ToString("yyyy/MM/dd HH:mm:ss") & SysDate.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

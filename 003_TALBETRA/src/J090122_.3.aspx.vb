@@ -303,10 +303,10 @@ Partial Public Class J090122画
 
         Dim strFunc As String = System.Reflection.MethodBase.GetCurrentMethod.Name
         Dim dtnow As Date = Date.Now
-        ' "yyyy/MM/dd HH:mm:ss" is 19 characters. Milliseconds are added without padding and the
+        ' "yyyy/MM/dd HH:mm:ss" is 19 characters. Milliseconds are padded to 3 digits and the
         ' string is cut to 20, so only the first millisecond digit is kept. For example, 7 ms adds
-        ' "7" and 123 ms adds "1".
-        Me.gupdchk(0) = dtnow.ToString("yyyy/MM/dd HH:mm:ss") & dtnow.Millisecond
+        ' "0" and 123 ms adds "1".
+        Me.gupdchk(0) = dtnow.ToString("yyyy/MM/dd HH:mm:ss") & dtnow.Millisecond.ToString("000")
         Me.gupdchk(0) = Me.gupdchk(0).Substring(0, 20)
         Try
             '請求ヘッダデータ更新

@@ -206,10 +206,10 @@ Public Class J09012画
         Data_Update = False
 
         Dim dtUpdChk As Date = Date.Now
-        ' The millisecond is not zero-padded, and only the first 20 characters are kept. After the
-        ' 19-character timestamp, a millisecond of 5 adds "5" and a millisecond of 123 adds only
+        ' The millisecond is zero-padded to 3 digits, and only the first 20 characters are kept. After the
+        ' 19-character timestamp, a millisecond of 5 adds "0" and a millisecond of 123 adds only
         ' "1". The string always has at least 20 characters, so Substring cannot fail.
-        gupdchk(0) = dtUpdChk.ToString("yyyy/MM/dd HH:mm:ss") & dtUpdChk.Millisecond
+        gupdchk(0) = dtUpdChk.ToString("yyyy/MM/dd HH:mm:ss") & dtUpdChk.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try
@@ -246,7 +246,7 @@ Public Class J09012画
         Dim strFunctionName As String = System.Reflection.MethodBase.GetCurrentMethod.Name
 
         Dim dtUpdChk As Date = Date.Now
-        gupdchk(0) = dtUpdChk.ToString("yyyy/MM/dd HH:mm:ss") & dtUpdChk.Millisecond
+        gupdchk(0) = dtUpdChk.ToString("yyyy/MM/dd HH:mm:ss") & dtUpdChk.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

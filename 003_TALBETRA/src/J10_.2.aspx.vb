@@ -245,11 +245,11 @@ Public Class J10画
         Dim MethodNm As String = MethodBase.GetCurrentMethod().Name
 
         Dim dtnow As Date = DateTime.Now
-        ' The token is "yyyy/MM/dd HH:mm:ss" (19 characters) followed by the milliseconds with no
-        ' padding. Cutting it to 20 keeps only the first millisecond digit: 457 ms gives
+        ' The token is "yyyy/MM/dd HH:mm:ss" (19 characters) followed by the milliseconds padded
+        ' to 3 digits. Cutting it to 20 keeps only the first millisecond digit: 457 ms gives
         ' "...:ss4", and 0 ms gives "...:ss0". The millisecond part always has at least one digit,
         ' so the string is never shorter than 20 and Substring cannot fail.
-        gupdchk(0) = dtnow.ToString("yyyy/MM/dd HH:mm:ss") & dtnow.Millisecond
+        gupdchk(0) = dtnow.ToString("yyyy/MM/dd HH:mm:ss") & dtnow.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
         Try
             sql = Sql_Update_Set_01()

@@ -250,9 +250,9 @@ Public Class J112画
         '更新チェック用日付
         Dim upd As Date = Date.Now
         ' The token is the save time as "yyyy/MM/dd HH:mm:ss" (19 characters) plus the millisecond
-        ' count. Cutting it to 20 characters keeps only the first millisecond digit, so 457 ms
-        ' gives "...:ss4", and both 7 ms and 700 ms give "...:ss7".
-        gupdchk(0) = upd.ToString("yyyy/MM/dd HH:mm:ss") & CStr(upd.Millisecond)
+        ' count, padded to 3 digits. Cutting it to 20 characters keeps the tenths digit, so 457 ms
+        ' gives "...:ss4", 7 ms gives "...:ss0" and 700 ms gives "...:ss7".
+        gupdchk(0) = upd.ToString("yyyy/MM/dd HH:mm:ss") & upd.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

@@ -409,9 +409,9 @@ Partial Public Class J11画
 
         'タイムスタンプの作成
         Dim dt As DateTime = DateTime.Now
-        ' "yyyy/MM/dd HH:mm:ss" is 19 characters, and the millisecond number is appended without
-        ' padding. The cut to 20 keeps only its first digit: 456 ms adds "4" and 7 ms adds "7".
-        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond
+        ' "yyyy/MM/dd HH:mm:ss" is 19 characters, and the millisecond number is padded to 3
+        ' digits. The cut to 20 keeps only its first digit: 456 ms adds "4" and 7 ms adds "0".
+        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

@@ -101,7 +101,7 @@ Public Class J21画
     ''' <summary>入力した金額・率を書く。UPDCHK が読んだときと違えば（他の人が書いた）例外</summary>
     Private Sub Data_Update(ByVal db As OdbcDbIf)
         Dim wrktime As DateTime = DateTime.Now
-        gupdchk(0) = (wrktime.ToString("yyyy/MM/dd HH:mm:ss") & wrktime.Millisecond).Substring(0, 20)
+        gupdchk(0) = (wrktime.ToString("yyyy/MM/dd HH:mm:ss") & wrktime.Millisecond.ToString("000")).Substring(0, 20)
         Dim sql As String = "WITH u AS (UPDATE JISY21 SET UPDCHK = ?"
         Dim prm As New List(Of Object) From {gupdchk(0)}
         For Each id As String In 金額.Concat(率)

@@ -250,10 +250,10 @@ Public Class JB51画
         Dim dtmNow As Date = Date.Now
 
         '更新日時をキーにする
-        gupdchk(0) = dtmNow.ToString("yyyy/MM/dd HH:mm:ss") & dtmNow.Millisecond
-        ' "yyyy/MM/dd HH:mm:ss" is 19 characters, and Millisecond adds at least one digit, so the
+        gupdchk(0) = dtmNow.ToString("yyyy/MM/dd HH:mm:ss") & dtmNow.Millisecond.ToString("000")
+        ' "yyyy/MM/dd HH:mm:ss" is 19 characters, and Millisecond adds three padded digits, so the
         ' string is always at least 20 long. Cutting to 20 keeps only the leading digit of the
-        ' millisecond count. For example, 10:20:30 and 456 ms give "2024/03/15 10:20:304".
+        ' millisecond count, the tenths. For example, 10:20:30 and 456 ms give "2024/03/15 10:20:304".
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

@@ -371,9 +371,9 @@ Partial Public Class JB521画
 
         Dim wDt As Date = Date.Now
         ' Builds the new check stamp: the 19-character "yyyy/MM/dd HH:mm:ss" text plus the
-        ' unpadded millisecond count, cut to 20 characters. With 789 ms the 22-character text
-        ' keeps only the "7". With 5 ms the text is already 20 characters and keeps the "5".
-        gupdchk(0) = wDt.ToString("yyyy/MM/dd HH:mm:ss") & wDt.Millisecond
+        ' millisecond count padded to 3 digits, cut to 20 characters. With 789 ms the 22-character text
+        ' keeps only the "7". With 5 ms the text is also 22 characters and keeps the "0".
+        gupdchk(0) = wDt.ToString("yyyy/MM/dd HH:mm:ss") & wDt.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

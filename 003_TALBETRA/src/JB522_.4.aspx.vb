@@ -347,9 +347,9 @@ Partial Public Class JB522画
         Dim datUpdChk As Date = Date.Now
 
         ' The stamp is the time of this save attempt: 19 characters of date and time followed by
-        ' the milliseconds without zero padding. Cutting to 20 characters keeps only the first
-        ' millisecond digit, so 250 ms keeps "2" and 7 ms keeps "7".
-        gupdchk(0) = datUpdChk.ToString("yyyy/MM/dd HH:mm:ss") & datUpdChk.Millisecond
+        ' the milliseconds zero-padded to 3 digits. Cutting to 20 characters keeps only the first
+        ' millisecond digit, so 250 ms keeps "2" and 7 ms keeps "0".
+        gupdchk(0) = datUpdChk.ToString("yyyy/MM/dd HH:mm:ss") & datUpdChk.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

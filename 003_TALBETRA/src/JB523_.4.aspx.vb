@@ -263,10 +263,10 @@ Partial Public Class JB523画
         Dim 接続In As Boolean = False
         Dim dt As Date = Date.Now
 
-        ' The formatted date and time are 19 characters, and the milliseconds (1 to 3 digits) are
+        ' The formatted date and time are 19 characters, and the milliseconds (padded to 3 digits) are
         ' appended after them. Cutting to 20 characters keeps only the first digit: 789 ms gives
-        ' "7", 5 ms gives "5".
-        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond
+        ' "7", 5 ms gives "0".
+        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
         Try
             ' The flag is set only after Connect succeeds. This way a failed connection is not

@@ -334,10 +334,10 @@ Partial Public Class JB524画
 
         '更新チェック用テーブルの更新
         Dim st As Date = DateTime.Now
-        ' The stamp is 19 characters of date and time followed by the milliseconds with no
-        ' padding. Cutting to 20 keeps only the first millisecond digit, so 470 ms and 47 ms both
-        ' leave 4, and 7 ms leaves 7.
-        gupdchk(0) = st.ToString("yyyy/MM/dd HH:mm:ss") & st.Millisecond
+        ' The stamp is 19 characters of date and time followed by the milliseconds padded to 3
+        ' digits. Cutting to 20 keeps only the first millisecond digit, so 470 ms leaves 4, and
+        ' 47 ms and 7 ms leave 0.
+        gupdchk(0) = st.ToString("yyyy/MM/dd HH:mm:ss") & st.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
         Try
             cn.Connect("kokuho", "kokuho", "DB_PASSWORD_PLACEHOLDER", -1)

@@ -316,14 +316,14 @@ Partial Public Class JB525画
 
         '更新時間設定 A520 高速化対応 2010.10/20
         Dim dt As Date = Date.Now
-        ' The stamp is the date and time to the second followed by the millisecond count without
-        ' zero padding. For example 2020/04/01 09:05:03 with 7 ms gives "2020/04/01 09:05:037",
+        ' The stamp is the date and time to the second followed by the millisecond count with
+        ' zero padding to 3 digits. For example 2020/04/01 09:05:03 with 7 ms gives "...09:05:03007",
         ' and with 123 ms gives "2020/04/01 09:05:03123" before trimming.
-        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond
+        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond.ToString("000")
         ' The first 19 characters are the date and time, so keeping 20 keeps only the first
         ' millisecond digit. Taking 20 never overruns, because the millisecond count always adds
-        ' at least one digit. The example above becomes "2020/04/01 09:05:031", and 7 ms and 700
-        ' ms both give the same stamp.
+        ' at least one digit. The example above becomes "2020/04/01 09:05:031", and 7 ms and 0
+        ' ms give the same stamp.
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

@@ -278,10 +278,10 @@ Partial Public Class JB526画
         Dim start As Boolean
 
         Dim wk_datetime As DateTime = DateTime.Now
-        ' "yyyy/MM/dd HH:mm:ss" is 19 characters, and the millisecond is appended unpadded, so
+        ' "yyyy/MM/dd HH:mm:ss" is 19 characters, and the millisecond is padded to 3 digits, so
         ' cutting to 20 keeps only its first digit. For example 14:07:09 and 45 ms gives
-        ' "2024/03/05 14:07:094".
-        gupdchk(0) = wk_datetime.ToString("yyyy/MM/dd HH:mm:ss") & wk_datetime.Millisecond
+        ' "2024/03/05 14:07:090".
+        gupdchk(0) = wk_datetime.ToString("yyyy/MM/dd HH:mm:ss") & wk_datetime.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
         Data_Update = False
         start = False

@@ -230,10 +230,10 @@ Public Class JB61画
         '更新前に更新チェック用データを作成し、セッションで保持しておく
         Dim dtnow As DateTime = DateTime.Now
         ' The stamp that this save will write. The date and time part is 19 characters, and
-        ' Millisecond is appended without padding. Cutting to 20 keeps only its first digit, so 7
-        ' ms and 734 ms both end in "7". Millisecond always gives at least one digit, so the
+        ' Millisecond is appended padded to 3 digits. Cutting to 20 keeps only its first digit, so 7
+        ' ms ends in "0" and 734 ms in "7". Millisecond always gives at least one digit, so the
         ' string is never shorter than 20.
-        gupdchk(0) = dtnow.ToString("yyyy/MM/dd HH:mm:ss") & dtnow.Millisecond
+        gupdchk(0) = dtnow.ToString("yyyy/MM/dd HH:mm:ss") & dtnow.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

@@ -223,7 +223,7 @@ Partial Public Class JB62画
 
         'チェックキー
         Dim dtToday As DateTime = DateTime.Now                      '現在日付・時刻
-        gupdchk(0) = dtToday.ToString("yyyy/MM/dd HH:mm:ss") & dtToday.Millisecond
+        gupdchk(0) = dtToday.ToString("yyyy/MM/dd HH:mm:ss") & dtToday.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

@@ -268,10 +268,10 @@ Partial Public Class JBB0画
 
         Dim dtNow As DateTime = DateTime.Now
         ' Builds the new UPDCHK stamp. The date-time part is 19 characters, and the millisecond
-        ' count is appended without padding.
-        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond
+        ' count is padded to 3 digits.
+        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond.ToString("000")
         ' Only the first 20 characters are kept, which is the 19-character time plus the first
-        ' millisecond digit. A millisecond of 457 adds "4" and a millisecond of 7 adds "7".
+        ' millisecond digit, the tenths. A millisecond of 457 adds "4" and a millisecond of 7 adds "0".
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

@@ -462,12 +462,12 @@ Partial Public Class JBC11画
 
         Dim wDate As DateTime = DateTime.Now   'チェックキーデータの更新
 
-        ' Date-time part is 19 characters and the millisecond count is appended unpadded, so it
-        ' adds one to three digits. Example: 14:05:09 with 457 ms gives "2016/03/31 14:05:09457".
-        gupdchk(0) = wDate.ToString("yyyy/MM/dd HH:mm:ss") & wDate.Millisecond
+        ' Date-time part is 19 characters and the millisecond count is padded to 3 digits, so it
+        ' adds three digits. Example: 14:05:09 with 457 ms gives "2016/03/31 14:05:09457".
+        gupdchk(0) = wDate.ToString("yyyy/MM/dd HH:mm:ss") & wDate.Millisecond.ToString("000")
 
         ' Keeping 20 characters leaves only the first digit of the milliseconds ("...:094" above),
-        ' and 7 ms and 745 ms both give 7. The string is never shorter than 20, so Substring
+        ' and 7 ms gives 0, 745 ms gives 7. The string is never shorter than 20, so Substring
         ' cannot throw.
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 

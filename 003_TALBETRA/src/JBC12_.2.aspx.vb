@@ -241,9 +241,9 @@ Public Class JBC12画
 
         Dim NowTime As DateTime = DateTime.Now
         ' This is the new update-check token written by this save. The date-time part is 19
-        ' characters and the millisecond is appended without padding. Cutting to 20 characters
-        ' keeps only its first digit, so 789 ms and 7 ms both leave "7".
-        gupdchk(0) = NowTime.ToString("yyyy/MM/dd HH:mm:ss") & NowTime.Millisecond
+        ' characters and the millisecond is padded to 3 digits. Cutting to 20 characters
+        ' keeps only its first digit, so 789 ms leaves "7" and 7 ms leaves "0".
+        gupdchk(0) = NowTime.ToString("yyyy/MM/dd HH:mm:ss") & NowTime.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

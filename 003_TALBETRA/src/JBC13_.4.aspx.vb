@@ -378,10 +378,10 @@ Partial Public Class JBC13画
         Data_Update = False
 
         Dim dtNow As DateTime = Now
-        ' The check stamp is the time to the second (19 characters) followed by the unpadded
-        ' millisecond count, cut to 20 characters, so only the first millisecond digit is kept.
-        ' With 457 ms the stamp ends in ":304" for second 30, and with 7 ms it ends in ":307".
-        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond
+        ' The check stamp is the time to the second (19 characters) followed by the millisecond
+        ' count padded to 3 digits, cut to 20 characters, so only the first millisecond digit is kept.
+        ' With 457 ms the stamp ends in ":304" for second 30, and with 7 ms it ends in ":300".
+        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

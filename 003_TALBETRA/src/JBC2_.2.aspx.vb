@@ -208,11 +208,11 @@ Public Class JBC2画
 
         Dim lckey As Date = DateTime.Now
         ' The stamp is "yyyy/MM/dd HH:mm:ss" (19 characters) followed by the millisecond count,
-        ' which has no padding. Cutting it to 20 characters keeps only the first millisecond
-        ' digit. For example, 10:20:30 with 7 ms gives "2024/03/05 10:20:307", and 123 ms gives
+        ' which is padded to 3 digits. Cutting it to 20 characters keeps only the first millisecond
+        ' digit. For example, 10:20:30 with 7 ms gives "2024/03/05 10:20:300", and 123 ms gives
         ' "...10:20:301". The millisecond count always adds at least one digit, so Substring(0,
         ' 20) cannot run short.
-        gupdchk(0) = lckey.ToString("yyyy/MM/dd HH:mm:ss") & lckey.Millisecond
+        gupdchk(0) = lckey.ToString("yyyy/MM/dd HH:mm:ss") & lckey.Millisecond.ToString("000")
 
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 

@@ -289,9 +289,9 @@ Public Class JBG公画
         '排他制御用更新チェックデータ(yyyy/MM/dd HH:mm:ss999 20バイト)をカレントにセット
         Dim dtkousin = DateTime.Now
         ' Builds the new concurrency token. "yyyy/MM/dd HH:mm:ss" is 19 characters and Millisecond
-        ' adds one to three unpadded digits, so the next line always has at least 20 characters to
-        ' cut. At 5 ms the token ends ":ss5"; at 123 ms it ends ":ss123" and is cut to ":ss1".
-        gupdchk(0) = dtkousin.ToString("yyyy/MM/dd HH:mm:ss") & dtkousin.Millisecond
+        ' adds three zero-padded digits, so the next line always has at least 20 characters to
+        ' cut. At 5 ms the token ends ":ss005", cut to ":ss0"; at 123 ms ":ss123" is cut to ":ss1".
+        gupdchk(0) = dtkousin.ToString("yyyy/MM/dd HH:mm:ss") & dtkousin.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
         Try
             'SQL

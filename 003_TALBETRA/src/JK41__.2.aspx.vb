@@ -390,7 +390,7 @@ Public Class JK41公画
     End Function
     ''' <summary>
     ''' Optimistic locking: a new token is written to UPDCHK, but only where UPDCHK still equals the
-    ''' token read with the row. A timestamp of 19 characters plus milliseconds, e.g. "…12:34:56"
+    ''' token read with the row. A timestamp of 19 characters plus 3-digit milliseconds, e.g. "…12:34:56"
     ''' &amp; "345", is cut to 20 characters, so only the first millisecond digit is kept.
     ''' </summary>
     Private Function Data_Update(ByVal db As OdbcDbIf) As Boolean
@@ -399,7 +399,7 @@ Public Class JK41公画
         Dim strMirror As String = MethodBase.GetCurrentMethod().Name
 
         Dim dtNow As DateTime = DateTime.Now                                                                        'update時排他制御
-        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & CStr(dtNow.Millisecond)
+        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
         Try
             strsql = Sql_Update_Set_01()

@@ -272,10 +272,10 @@ Public Class JK44画
 
 #Region "共通処理(UPDCHK)"
         Dim wrktime As DateTime = System.DateTime.Now
-        ' "yyyy/MM/dd HH:mm:ss" is 19 characters, and the millisecond is added without padding.
-        ' The cut to 20 therefore keeps only its first digit: 123 ms keeps "1", 7 ms keeps "7".
+        ' "yyyy/MM/dd HH:mm:ss" is 19 characters, and the millisecond is padded to 3 digits.
+        ' The cut to 20 therefore keeps only its first digit: 123 ms keeps "1", 7 ms keeps "0".
         ' The text is never shorter than 20, so Substring cannot fail.
-        gupdchk(0) = wrktime.ToString("yyyy/MM/dd HH:mm:ss") & wrktime.Millisecond
+        gupdchk(0) = wrktime.ToString("yyyy/MM/dd HH:mm:ss") & wrktime.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
 #End Region

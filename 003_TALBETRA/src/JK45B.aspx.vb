@@ -206,9 +206,9 @@ Public Class JK45B画
         '更新チェック用の値追加
         Dim dt As Date = Date.Now
         ' gupdchk(0) becomes the new UPDCHK stamp. The 19-character time text is followed by the
-        ' unpadded millisecond value and cut to 20 characters, so milliseconds 345 leave only the
-        ' digit 3.
-        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond
+        ' millisecond value padded to 3 digits and cut to 20 characters, so 345 ms leaves only the
+        ' digit 3, the tenths.
+        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

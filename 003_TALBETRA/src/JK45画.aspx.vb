@@ -108,7 +108,7 @@ Public Class JK45画
     ''' <summary>記入者の欄を書く（日付が空なら null）。UPDCHK が読んだときと違えば（他の人が書いた）例外</summary>
     Private Sub Data_Update(ByVal db As OdbcDbIf)
         Dim wrktime As DateTime = DateTime.Now
-        gupdchk(0) = (wrktime.ToString("yyyy/MM/dd HH:mm:ss") & wrktime.Millisecond).Substring(0, 20)
+        gupdchk(0) = (wrktime.ToString("yyyy/MM/dd HH:mm:ss") & wrktime.Millisecond.ToString("000")).Substring(0, 20)
         Dim sql As String = "WITH u AS (UPDATE JISK042 SET UPDCHK = ?"
         Dim prm As New List(Of Object) From {gupdchk(0)}
         For Each id As String In 記入

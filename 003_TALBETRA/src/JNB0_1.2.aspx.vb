@@ -229,10 +229,10 @@ Public Class JNB0画1
 
         ''//データ更新開始時間取得
         Dim dt As DateTime = DateTime.Now
-        ' The stamp is 19 characters plus the millisecond count with no padding, cut to 20. That
-        ' keeps only the first millisecond digit, so 457 ms and 45 ms both end in "4". The string
+        ' The stamp is 19 characters plus the millisecond count padded to 3 digits, cut to 20. That
+        ' keeps only the first millisecond digit, so 457 ms ends in "4" and 45 ms in "0". The string
         ' is always at least 20 characters, so Substring cannot throw.
-        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") + CStr(dt.Millisecond)
+        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") + dt.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
         Try
             ''//データベースに接続
@@ -281,7 +281,7 @@ Public Class JNB0画1
 
         ''//データ更新開始時間取得
         Dim dt As DateTime = DateTime.Now
-        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") + CStr(dt.Millisecond)
+        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") + dt.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
         ' Slot 1 and the session are updated here before the caller commits. If a later step
         ' fails, the caller must put the old stamp back.

@@ -245,11 +245,11 @@ Public Class JNB0画2
         Dim rtn As Boolean = False
         Dim sMsg As String = System.Reflection.MethodBase.GetCurrentMethod().Name   'ログ用メソッド名取得
         Dim udatetime As DateTime = DateTime.Now
-        ' New concurrency token. The 19-character "yyyy/MM/dd HH:mm:ss" text has the unpadded
-        ' millisecond value appended, then is cut to 20 characters. Example: 10:20:30 with 457 ms
+        ' New concurrency token. The 19-character "yyyy/MM/dd HH:mm:ss" text has the millisecond
+        ' value appended as 3 digits, then is cut to 20 characters. Example: 10:20:30 with 457 ms
         ' gives "2013/07/15 10:20:30457", which becomes "2013/07/15 10:20:304". With 7 ms it ends
-        ' in "307", so the 20th character is always the first digit of the millisecond count.
-        gupdchk(0) = udatetime.ToString("yyyy/MM/dd HH:mm:ss") & udatetime.Millisecond
+        ' in "300", so the 20th character is always the tenths of a second.
+        gupdchk(0) = udatetime.ToString("yyyy/MM/dd HH:mm:ss") & udatetime.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try
@@ -290,7 +290,7 @@ Public Class JNB0画2
         Dim flg As Boolean = False
 
         Dim udatetime As DateTime = DateTime.Now
-        gupdchk(0) = udatetime.ToString("yyyy/MM/dd HH:mm:ss") & udatetime.Millisecond
+        gupdchk(0) = udatetime.ToString("yyyy/MM/dd HH:mm:ss") & udatetime.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

@@ -299,9 +299,9 @@ Public Class JNG0画
 
         ' 更新用排他制御ロック番号 退避(20桁)
         Dim wk As DateTime = DateTime.Now                                       ' 現在の日付時刻を取得
-        ' The stamp is the time to the second (19 characters) plus unpadded milliseconds, cut to
+        ' The stamp is the time to the second (19 characters) plus milliseconds padded to 3 digits, cut to
         ' 20 characters. For example, 457 ms keeps only "4".
-        gupdchk(0) = wk.ToString("yyyy/MM/dd HH:mm:ss") & wk.Millisecond        ' 現在日時をセット（ミリ秒まで）
+        gupdchk(0) = wk.ToString("yyyy/MM/dd HH:mm:ss") & wk.Millisecond.ToString("000")        ' 現在日時をセット（ミリ秒まで）
         gupdchk(0) = gupdchk(0).Substring(0, 20)                                ' 20文字に切り取る
 
         Try
@@ -352,11 +352,11 @@ Public Class JNG0画
 
         ' 更新用排他制御ロック番号 退避(20桁)
         Dim wk As DateTime = DateTime.Now                                       ' 現在の日付時刻を取得
-        ' The stamp is the time to the second (19 characters) plus the milliseconds without
-        ' padding, cut to 20 characters. Only the first millisecond digit survives: 457 ms ends in
-        ' "4" and 7 ms ends in "7". The string is never shorter than 20 characters, so Substring
+        ' The stamp is the time to the second (19 characters) plus the milliseconds with zero
+        ' padding to 3 digits, cut to 20 characters. Only the tenths digit survives: 457 ms ends in
+        ' "4" and 7 ms ends in "0". The string is never shorter than 20 characters, so Substring
         ' cannot fail.
-        gupdchk(0) = wk.ToString("yyyy/MM/dd HH:mm:ss") & wk.Millisecond        ' 現在日時をセット（ミリ秒まで）
+        gupdchk(0) = wk.ToString("yyyy/MM/dd HH:mm:ss") & wk.Millisecond.ToString("000")        ' 現在日時をセット（ミリ秒まで）
         gupdchk(0) = gupdchk(0).Substring(0, 20)                                ' 20文字に切り取る
 
         Try

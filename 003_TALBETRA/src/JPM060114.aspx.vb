@@ -552,11 +552,11 @@ Partial Public Class J060114画
         Dim datetime_Now = DateTime.Now
         ' gupdchk must already hold at least three entries from Session("UpdChk"). This line runs
         ' outside the Try, so a missing array fails without being logged. The stamp is the
-        ' 19-character "yyyy/MM/dd HH:mm:ss" text plus the millisecond count with no padding, so
-        ' it is 20 to 22 characters long.
-        gupdchk(0) = datetime_Now.ToString("yyyy/MM/dd HH:mm:ss") & datetime_Now.Millisecond
+        ' 19-character "yyyy/MM/dd HH:mm:ss" text plus the millisecond count padded to 3 digits, so
+        ' it is 22 characters long.
+        gupdchk(0) = datetime_Now.ToString("yyyy/MM/dd HH:mm:ss") & datetime_Now.Millisecond.ToString("000")
         ' Cutting to 20 characters never fails and keeps only the first millisecond digit. For
-        ' example, 7 ms keeps "7", 47 ms keeps "4" and 347 ms keeps "3".
+        ' example, 7 ms and 47 ms keep "0" and 347 ms keeps "3".
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
 

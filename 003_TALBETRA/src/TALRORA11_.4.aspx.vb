@@ -466,11 +466,11 @@ Partial Public Class TALRORA11画
         '更新チェック用
         Dim UpTime As Date = DateTime.Now '更新時刻退避
         '↓↓↓更新時にこれを行う↓↓↓
-        gupdchk(0) = UpTime.ToString("yyyy/MM/dd HH:mm:ss") & UpTime.Millisecond
+        gupdchk(0) = UpTime.ToString("yyyy/MM/dd HH:mm:ss") & UpTime.Millisecond.ToString("000")
 
-        ' "yyyy/MM/dd HH:mm:ss" is 19 characters and the millisecond is appended without padding,
+        ' "yyyy/MM/dd HH:mm:ss" is 19 characters and the millisecond is padded to 3 digits,
         ' so cutting to 20 keeps only its first digit. 13:04:05 with 123 ms gives "13:04:051", and
-        ' with 7 ms gives "13:04:057". The string is never shorter than 20, so Substring cannot
+        ' with 7 ms gives "13:04:050". The string is never shorter than 20, so Substring cannot
         ' throw.
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
@@ -528,7 +528,7 @@ Partial Public Class TALRORA11画
         Dim msg As String = System.Reflection.MethodBase.GetCurrentMethod().Name 'メソッド名取得
 
         Dim UpTime As Date = DateTime.Now
-        gupdchk(0) = UpTime.ToString("yyyy/MM/dd HH:mm:ss") & UpTime.Millisecond
+        gupdchk(0) = UpTime.ToString("yyyy/MM/dd HH:mm:ss") & UpTime.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try

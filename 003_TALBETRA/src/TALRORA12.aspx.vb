@@ -225,7 +225,7 @@ Public Class TALRORA12画
         Dim OK_flg As Boolean = False
         Dim WW As DateTime = DateTime.Now
         Dim WW_Updchk As String
-        WW_Updchk = WW.ToString("yyyy/MM/dd HH:mm:ss") & WW.Millisecond      'ミリ秒の精度で排他チェックをするため比較用キーにミリ秒を含める
+        WW_Updchk = WW.ToString("yyyy/MM/dd HH:mm:ss") & WW.Millisecond.ToString("000")      'ミリ秒の精度で排他チェックをするため比較用キーにミリ秒を含める
 
         gupdchk(0) = WW_Updchk
         gupdchk(0) = gupdchk(0).Substring(0, 20)
@@ -275,7 +275,7 @@ Public Class TALRORA12画
 
         Dim WW As DateTime = DateTime.Now
         Dim WW_Updchk As String
-        WW_Updchk = WW.ToString("yyyy/MM/dd HH:mm:ss") & WW.Millisecond      'ミリ秒の精度で排他チェックをするため比較用キーにミリ秒を含める
+        WW_Updchk = WW.ToString("yyyy/MM/dd HH:mm:ss") & WW.Millisecond.ToString("000")      'ミリ秒の精度で排他チェックをするため比較用キーにミリ秒を含める
 
         gupdchk(0) = WW_Updchk
         gupdchk(0) = gupdchk(0).Substring(0, 20)

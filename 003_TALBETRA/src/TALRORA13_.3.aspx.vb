@@ -406,8 +406,8 @@ Partial Public Class TALRORA13画
         '更新キーのセット
         Dim dtNow As DateTime = DateTime.Now
         ' The key is cut to 20 characters: the 19-character timestamp plus only the first digit of
-        ' the unpadded millisecond. A millisecond of 7 and one of 456 add "7" and "4".
-        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond
+        ' the millisecond padded to 3 digits. A millisecond of 7 and one of 456 add "0" and "4".
+        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond.ToString("000")
         ' Taking 20 characters never fails here, because the timestamp is 19 characters and at
         ' least one millisecond digit always follows.
         gupdchk(0) = gupdchk(0).Substring(0, 20)
@@ -466,7 +466,7 @@ Partial Public Class TALRORA13画
         '更新キーのセット
         Dim dtNow As DateTime = DateTime.Now
         ' This is the same 20-character key derivation as in the overload without a connection.
-        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond
+        gupdchk(0) = dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         '関数名取得

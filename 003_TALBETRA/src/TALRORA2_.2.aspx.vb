@@ -231,11 +231,11 @@ Public Class TALRORA2画
 
         ' 更新チェック用
         Dim dt As DateTime = DateTime.Now
-        ' The stamp is the 19-character "yyyy/MM/dd HH:mm:ss" text followed by the unpadded
+        ' The stamp is the 19-character "yyyy/MM/dd HH:mm:ss" text followed by the 3-digit padded
         ' millisecond count, cut back to 20 characters. For example, 10:20:30 with 123 ms gives
-        ' "2024/03/15 10:20:301", and with 7 ms gives "2024/03/15 10:20:307". Milliseconds add at
+        ' "2024/03/15 10:20:301", and with 7 ms gives "2024/03/15 10:20:300". Milliseconds add at
         ' least one digit, so Substring never runs short.
-        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond
+        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try
@@ -292,7 +292,7 @@ Public Class TALRORA2画
 
         ' 更新チェック用
         Dim dt As DateTime = DateTime.Now
-        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond
+        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond.ToString("000")
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
         Try
