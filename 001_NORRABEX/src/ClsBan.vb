@@ -651,6 +651,7 @@ Public Class ClsBan
             myDr.Dispose()
 
         Catch ex As Exception
+            If myDr IsNot Nothing Then myDr.Dispose()
             Throw New Exception("Exist " & ex.Message, ex)
         End Try
         Return result
