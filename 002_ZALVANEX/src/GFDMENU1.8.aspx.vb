@@ -178,6 +178,7 @@ Partial Public Class GFDMENU1
             End If
 
         Catch ex As Exception
+            If dcmd IsNot Nothing Then dcmd.Dispose()
             Throw New Exception("訂正報作成 " & ex.Message, ex)
 
         Finally

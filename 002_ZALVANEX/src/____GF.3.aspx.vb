@@ -430,6 +430,7 @@ Partial Public Class 報告選択GF
             READER.Dispose()
 
         Catch ex As Exception
+            If READER IsNot Nothing Then READER.Dispose()
             Throw New Exception("Refer " & ex.Message, ex)
         End Try
 
