@@ -388,6 +388,7 @@ Partial Public Class J07011画
             blnResult = True
 
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Dispose()
             ' The error line records the client address, browser, user, screen and method, in the
             ' layout set by cm.ErrorLogMessageFormat.
             Dim IPaddress As String = Web.HttpContext.Current.Request.UserHostAddress

@@ -246,6 +246,7 @@ Public Class J0102画
             bln = True
 
         Catch ex As Exception
+            If Rs IsNot Nothing Then Rs.Dispose()
 
             'ログ書込み
             Dim strHOSTADD As String = System.Web.HttpContext.Current.Request.UserHostAddress

@@ -282,6 +282,7 @@ Partial Public Class J01画2
 
             Data_Set = True
         Catch ex As Exception
+            If rsDb IsNot Nothing Then rsDb.Dispose()
 
             Dim host = System.Web.HttpContext.Current.Request.UserHostAddress
             Dim browser = Request.Browser.Browser + Request.Browser.Version

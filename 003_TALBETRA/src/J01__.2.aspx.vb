@@ -231,6 +231,7 @@ Public Class J01公画
             Data_Set = True
 
         Catch ex As Exception
+            If hReader IsNot Nothing Then hReader.Dispose()
             Dim IPAddress As String = System.Web.HttpContext.Current.Request.UserHostAddress
             Dim Browser As String = Request.Browser.Browser + Request.Browser.Version
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, IPAddress, Browser, guserid, "J01公画", ﾒｿｯﾄﾞ, ex.Source, ex.Message))

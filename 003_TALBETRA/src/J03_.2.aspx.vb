@@ -266,6 +266,7 @@ Partial Public Class J03画
             Data_Set = True
 
         Catch ex As Exception
+            If Dr IsNot Nothing Then Dr.Dispose()
             Dim uip As String = System.Web.HttpContext.Current.Request.UserHostAddress
             Dim ubr As String = Request.Browser.Browser & Request.Browser.Version
 

@@ -474,6 +474,7 @@ Partial Public Class J04画
             rtn = True                                  '正常に処理が終了した場合
 
         Catch ex As Exception
+            If OdbcReader IsNot Nothing Then OdbcReader.Dispose()
 
             Dim userHostAddress = HttpContext.Current.Request.UserHostAddress
             Dim userAgent = Request.Browser.Browser + Request.Browser.Version

@@ -250,6 +250,7 @@ Partial Public Class J0501H画
             Data_Set = True
 
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Dispose()
             Dim sIPAddress As String = System.Web.HttpContext.Current.Request.UserHostAddress
             Dim sBrowser As String = Request.Browser.Browser & Request.Browser.Version
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, sIPAddress, sBrowser, guserid, "J0501H画", MethodName, ex.Source, ex.Message))

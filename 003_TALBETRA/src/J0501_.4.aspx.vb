@@ -302,6 +302,7 @@ Partial Public Class J0501画
 
             Data_Set_Bool = True
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Dispose()
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, _
                                       System.Web.HttpContext.Current.Request.UserHostAddress, _
                                       Request.Browser.Browser & Request.Browser.Version, _

@@ -227,6 +227,7 @@ Public Class J0502画
             rtn = True
 
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Dispose()
             'ログ
             Dim strIPadress As String = HttpContext.Current.Request.UserHostAddress
             Dim strBrowser As String = Request.Browser.Browser & Request.Browser.Version

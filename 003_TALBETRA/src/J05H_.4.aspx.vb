@@ -270,6 +270,7 @@ Partial Public Class J05H画
             flag = True
 
         Catch ex As Exception
+            If rsDATA IsNot Nothing Then rsDATA.Dispose()
             ' localAddress holds the browser name and version, not an address.
             Dim remoteAddress As String = Web.HttpContext.Current.Request.UserHostAddress
             Dim localAddress As String = Request.Browser.Browser & Request.Browser.Version

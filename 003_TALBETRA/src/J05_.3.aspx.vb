@@ -303,6 +303,7 @@ Partial Public Class J05画
 
             rtn = True
         Catch ex As Exception
+            If adp IsNot Nothing Then adp.Dispose()
             Dim strHostName As String = System.Web.HttpContext.Current.Request.UserHostAddress
             Dim strBrowser As String = Request.Browser.Browser + Request.Browser.Version
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, _

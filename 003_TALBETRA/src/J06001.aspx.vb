@@ -88,6 +88,7 @@ Partial Public Class J06001画
             Return True     '正常
 
         Catch ex As Exception
+            If odr IsNot Nothing Then odr.Dispose()
             Dim pHost As String = System.Web.HttpContext.Current.Request.UserHostAddress       'IPアドレス
             Dim pBrowser As String = Request.Browser.Browser + Request.Browser.Version         'ブラウザ種類
             Call cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, pHost, pBrowser, guserid, "J06001画", PrcNm, ex.Source, ex.Message))

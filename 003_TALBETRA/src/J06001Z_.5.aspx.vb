@@ -65,6 +65,7 @@ Partial Public Class J06001Z画
             Data_Set = True
 
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Dispose()
             Dim xip As String = Web.HttpContext.Current.Request.UserHostAddress
             Dim xab As String = Request.Browser.Browser + Request.Browser.Version
 

@@ -452,6 +452,7 @@ Partial Public Class J06002画
             dr.Dispose()
             rtn = True
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Dispose()
             Dim ipaddress As String = System.Web.HttpContext.Current.Request.UserHostAddress
             Dim Browser As String = Request.Browser.Browser + Request.Browser.Version
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, ipaddress, Browser, guserid, "J06002画", thismethod, ex.Source, ex.Message))

@@ -559,6 +559,7 @@ Partial Public Class J06003画
 
             Data_Set = True
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Dispose()
             Dim strHostName As String = System.Web.HttpContext.Current.Request.UserHostAddress
             Dim strBrowserName As String = Request.Browser.Browser + Request.Browser.Version
             ' The log line names the client address, browser, user, this screen and the failing

@@ -40,6 +40,7 @@ Partial Public Class J06004画
             ' True means the query ran, whether or not a row was found.
             blnRet = True
         Catch ex As Exception
+            If objReader IsNot Nothing Then objReader.Dispose()
             Dim errUserHostAddress As String = System.Web.HttpContext.Current.Request.UserHostAddress
             Dim errBrowserNameAndVer As String = Request.Browser.Browser + Request.Browser.Version
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, errUserHostAddress, errBrowserNameAndVer, guserid, "J06004画", Method, ex.Source, ex.Message))

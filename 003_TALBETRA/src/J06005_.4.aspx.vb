@@ -547,6 +547,7 @@ Partial Public Class J06005画
             dr.Dispose()
             Data_Set = True
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Dispose()
             Dim address As String = System.Web.HttpContext.Current.Request.UserHostAddress
             Dim browser As String = Request.Browser.Browser + Request.Browser.Version
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, address, browser, guserid, "J06005画", msg, ex.Source, ex.Message))

@@ -655,6 +655,7 @@ Partial Public Class J06006画
             Data_Set = True
 
         Catch ex As Exception
+            If OdbcReader IsNot Nothing Then OdbcReader.Dispose()
 
             Dim IpAddress As String = System.Web.HttpContext.Current.Request.UserHostAddress
             Dim Browser As String = Request.Browser.Browser + Request.Browser.Version

@@ -303,6 +303,7 @@ Public Class J06011Z画
             OraReader.Dispose()
             ret = True
         Catch ex As Exception
+            If OraReader IsNot Nothing Then OraReader.Dispose()
             sCurIP = System.Web.HttpContext.Current.Request.UserHostAddress
             sBrowser = Request.Browser.Browser & Request.Browser.Version
             sErrMsg = String.Format(cm.ErrorLogMessageFormat, sCurIP, sBrowser, guserid, "J06011Z画",

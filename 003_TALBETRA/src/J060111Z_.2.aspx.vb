@@ -392,6 +392,7 @@ Public Class J060111Z画
             Rd.Dispose()
             Data_Set = True
         Catch ex As Exception
+            If Rd IsNot Nothing Then Rd.Dispose()
             Dim UserHost = System.Web.HttpContext.Current.Request.UserHostAddress
             Dim Browser = Request.Browser.Browser + Request.Browser.Version
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, UserHost, Browser, guserid, "J060111Z画", sname, ex.Source, ex.Message))

@@ -66,6 +66,7 @@ Partial Public Class J060111画
             Data_Set = True
 
         Catch ex As Exception
+            If dbReader IsNot Nothing Then dbReader.Dispose()
 
             ' The log line records client address, browser, user and screen id, so errors can be
             ' traced to the session that raised them.

@@ -70,6 +70,7 @@ Partial Public Class J060112画
 
             Data_Set = True
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Dispose()
             Dim strIp As String = System.Web.HttpContext.Current.Request.UserHostAddress
             Dim strBrowser As String = Request.Browser.Browser + Request.Browser.Version
             ' The log line records client address, browser and version, user, screen name, method,

@@ -378,6 +378,7 @@ Public Class J060112Z画
 
             Ret = True
         Catch ex As Exception
+            If Rs IsNot Nothing Then Rs.Dispose()
             Dim host As String = HttpContext.Current.Request.UserHostAddress
             Dim brw As String = Request.Browser.Browser + Request.Browser.Version
 

@@ -395,6 +395,7 @@ Partial Public Class J060113Z画
 
             Data_Set = True
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Dispose()
             'エラーログ書込み
             Dim HostAddress As String = Web.HttpContext.Current.Request.UserHostAddress
             Dim strBrowserAgent As String = Request.Browser.Browser & Request.Browser.Version

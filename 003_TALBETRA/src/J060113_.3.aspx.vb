@@ -69,6 +69,7 @@ Partial Public Class J060113画
 
             RetValue = True
         Catch ex As Exception
+            If dbReader IsNot Nothing Then dbReader.Dispose()
             Dim UserAddress As String = System.Web.HttpContext.Current.Request.UserHostAddress
             Dim UserBrowser As String = Me.Request.Browser.Browser + Me.Request.Browser.Version
             Call cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, UserAddress, UserBrowser, guserid, "J060113画", LogMsg, ex.Source, ex.Message))

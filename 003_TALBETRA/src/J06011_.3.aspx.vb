@@ -549,6 +549,7 @@ Partial Public Class J06011画
             RtnSw = True
 
         Catch ex As Exception
+            If odr IsNot Nothing Then odr.Dispose()
 
             Dim userip As String = System.Web.HttpContext.Current.Request.UserHostAddress()
             Dim browser As String = Me.Request.Browser.Browser + Me.Request.Browser.Version

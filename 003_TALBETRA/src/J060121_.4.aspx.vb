@@ -471,6 +471,7 @@ Partial Public Class J060121画
             Data_Set = True
 
         Catch ex As Exception
+            If odr IsNot Nothing Then odr.Dispose()
             Dim clientIp As String = System.Web.HttpContext.Current.Request.UserHostAddress
             Dim clientEnv As String = Me.Request.Browser.Browser + Me.Request.Browser.Version
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, clientIp, clientEnv, guserid, "J060121画", クラス名, ex.Source, ex.Message))

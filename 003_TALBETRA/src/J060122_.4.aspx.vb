@@ -464,6 +464,7 @@ Partial Public Class J060122画
             dr.Dispose()
             bRtn = True
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Dispose()
             Dim hostAddress As String = HttpContext.Current.Request.UserHostAddress()
             Dim browserName As String = Request.Browser.Browser + Request.Browser.Version
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, hostAddress, browserName, guserid, "J060122画", strMethod, ex.Source, ex.Message))

@@ -506,6 +506,7 @@ Partial Public Class J060123画
 
             Data_Set = True
         Catch ex As Exception
+            If dw IsNot Nothing Then dw.Dispose()
             ' The log line records client address, browser, user, page name and method along with
             ' the exception.
             Dim ur As String = System.Web.HttpContext.Current.Request.UserHostAddress

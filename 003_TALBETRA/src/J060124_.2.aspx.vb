@@ -316,6 +316,7 @@ Partial Public Class J060124画
 
             Data_Set = True
         Catch ex As Exception
+            If Rd IsNot Nothing Then Rd.Dispose()
             ' Logs the client address, browser, user, page and method with the error before
             ' rethrowing.
             Dim sUser As String = HttpContext.Current.Request.UserHostAddress

@@ -290,6 +290,7 @@ Public Class J06012画
             rtn = True
 
         Catch ex As Exception
+            If Rd IsNot Nothing Then Rd.Dispose()
             Dim usr_ipadr As String = System.Web.HttpContext.Current.Request.UserHostAddress()
             Dim usr_browser As String = Me.Request.Browser.Browser & Me.Request.Browser.Version
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, usr_ipadr, usr_browser, guserid, "J06012画", Title, ex.Source, ex.Message))

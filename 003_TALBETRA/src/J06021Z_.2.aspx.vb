@@ -298,6 +298,7 @@ Public Class J06021Z画
             bln = True
 
         Catch ex As Exception
+            If RdJS06 IsNot Nothing Then RdJS06.Dispose()
             Dim sUserHostAddress As String = HttpContext.Current.Request.UserHostAddress
             Dim sBrowser As String = Me.Request.Browser.Browser + Me.Request.Browser.Version
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat,

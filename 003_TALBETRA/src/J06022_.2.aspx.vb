@@ -289,6 +289,7 @@ Public Class J06022画
             blnReturn = True
 
         Catch ex As Exception
+            If Rd IsNot Nothing Then Rd.Dispose()
 
             Dim tempIP As String = System.Web.HttpContext.Current.Request.UserHostAddress
             Dim tempBrowser As String = Request.Browser.Browser & Request.Browser.Version

@@ -308,6 +308,7 @@ Partial Public Class J06031Z画
             dr.Dispose()
             Return True
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Dispose()
             Dim HostAddress As String = System.Web.HttpContext.Current.Request.UserHostAddress
             Dim Browser As String = Me.Request.Browser.Browser & Me.Request.Browser.Version
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, HostAddress, Browser, guserid, "J06031Z画", methodName, ex.Source, ex.Message))

@@ -380,6 +380,7 @@ Partial Public Class J06032画
             dr.Dispose()
             ret = True
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Dispose()
             Dim ipAddress As String = Web.HttpContext.Current.Request.UserHostAddress
             Dim ua As String = Request.Browser.Browser + Request.Browser.Version
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, ipAddress, ua, guserid, "J06032画", methodName, ex.Source, ex.Message))

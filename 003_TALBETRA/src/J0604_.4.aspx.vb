@@ -279,6 +279,7 @@ Partial Public Class J0604画
 
             funcOK = True
         Catch ex As Exception
+            If dbRead IsNot Nothing Then dbRead.Dispose()
             Dim ﾕｰｻﾞ情報 As String = System.Web.HttpContext.Current.Request.UserHostAddress
             Dim ﾌﾞﾗｳｻﾞ情報 As String = Request.Browser.Browser + Request.Browser.Version
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, ﾕｰｻﾞ情報, ﾌﾞﾗｳｻﾞ情報, guserid, "J0604画", ss, ex.Source, ex.Message))

@@ -80,6 +80,7 @@ Partial Public Class J070111F画
             dr.Dispose()
             Data_Set = True
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Dispose()
             ' Besides the exception source and message, the log line records the client address,
             ' browser name and version, user, screen and method name.
             Dim sCLIENTIP As String = System.Web.HttpContext.Current.Request.UserHostAddress

@@ -111,6 +111,7 @@ Partial Public Class J070112F画
             Data_Set = True
 
         Catch exp As Exception
+            If dtrSet IsNot Nothing Then dtrSet.Dispose()
             '***ログ出力***
             Dim userHostAddress As String = System.Web.HttpContext.Current.Request.UserHostAddress
             Dim browser As String = Request.Browser.Browser & Request.Browser.Version

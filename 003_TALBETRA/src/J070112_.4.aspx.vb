@@ -408,6 +408,7 @@ Partial Public Class J070112画
             MyReader.Dispose()
             sts = True
         Catch ex As Exception
+            If MyReader IsNot Nothing Then MyReader.Dispose()
             Dim uhost As String = System.Web.HttpContext.Current.Request.UserHostAddress '▽2016.02.23 ＤＢエラー時のログを出力するように修正
             Dim browser As String = Request.Browser.Browser & Request.Browser.Version '▽2016.02.23 ＤＢエラー時のログを出力するように修正
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, uhost, browser, guserid, "J070112画", ProcName, ex.Source, ex.Message))

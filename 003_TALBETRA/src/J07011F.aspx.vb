@@ -96,6 +96,7 @@ Partial Public Class J07011F画
             retSts = True
 
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Dispose()
             Dim ipaddress As String = Web.HttpContext.Current.Request.UserHostAddress
             Dim brow As String = Request.Browser.Browser + Request.Browser.Version
             LogWrite(String.Format(ErrorLogMessageFormat, ipaddress, brow, guserid, "J07011F画", strMethodName, ex.Source, ex.Message))

@@ -78,6 +78,7 @@ Partial Public Class J07011FZ画
             rs.Dispose()
             WRET = True
         Catch ex As Exception
+            If rs IsNot Nothing Then rs.Dispose()
             Dim sHostName As String = System.Web.HttpContext.Current.Request.UserHostAddress
             Dim sBrowser As String = Request.Browser.Browser + Request.Browser.Version
             LogWrite(String.Format(ErrorLogMessageFormat, sHostName, sBrowser, guserid, "J07011FZ画", bMethodName, ex.Source, ex.Message))

@@ -84,6 +84,7 @@ Partial Public Class J07015F画
             RtCd = True
 
         Catch ex As Exception
+            If myReader IsNot Nothing Then myReader.Dispose()
             Dim ipaddress As String = HttpContext.Current.Request.UserHostAddress
             Dim browser As String = Request.Browser.Browser + Request.Browser.Version
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, ipaddress, browser, guserid, "J07015F画", MethodName, ex.Source, ex.Message))

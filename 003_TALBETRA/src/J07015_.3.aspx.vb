@@ -385,6 +385,7 @@ Partial Public Class J07015画
             Data_Set = True
 
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Dispose()
 
             'エラー内容をログファイルに出力
             Dim UserIPAddress As String = System.Web.HttpContext.Current.Request.UserHostAddress

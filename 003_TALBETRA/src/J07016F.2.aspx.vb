@@ -90,6 +90,7 @@ Partial Public Class J07016F画
             dr.Dispose()
             Data_Set = True
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Dispose()
             'ブラウザ情報取得
             'サーバー内のErrorログへ書き込み
             'アプリケーション内で処理した場合、呼出し元へ制御を渡す

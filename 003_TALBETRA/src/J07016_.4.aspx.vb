@@ -378,6 +378,7 @@ Partial Public Class J07016画
 
             blnReturn = True
         Catch ex As Exception
+            If OdbcReader IsNot Nothing Then OdbcReader.Dispose()
             Dim strIpAddress As String = System.Web.HttpContext.Current.Request.UserHostAddress
             Dim strBrowser As String = Request.Browser.Browser & Request.Browser.Version
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, strIpAddress, strBrowser,

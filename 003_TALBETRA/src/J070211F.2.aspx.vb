@@ -90,6 +90,7 @@ Partial Public Class J070211F画
             ret = True
 
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Dispose()
             Dim ip As String = System.Web.HttpContext.Current.Request.UserHostAddress
             Dim bw As String = Request.Browser.Browser + Request.Browser.Version
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, ip, bw, guserid, "J070211F画", msg, ex.Source, ex.Message))

@@ -93,6 +93,7 @@ Partial Public Class J070211FZ画
             bln = True
 
         Catch ex As System.Exception
+            If dbReader IsNot Nothing Then dbReader.Dispose()
 
             Dim userHostAddress = HttpContext.Current.Request.UserHostAddress
             Dim userAgent = Me.Request.Browser.Browser + Me.Request.Browser.Version

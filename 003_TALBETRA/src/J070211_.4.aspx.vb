@@ -386,6 +386,7 @@ Partial Public Class J070211画
             dbReader.Dispose()
             Data_Set = True
         Catch ex As Exception
+            If dbReader IsNot Nothing Then dbReader.Dispose()
             ' The failure is logged with host, browser and user, then rethrown so the caller
             ' handles it on its own connection.
             Dim sHostName As String = System.Web.HttpContext.Current.Request.UserHostAddress

@@ -92,6 +92,7 @@ Partial Public Class J07021FZ画
             FncRtn = True
 
         Catch ex As Exception
+            If reader IsNot Nothing Then reader.Dispose()
             Dim host As String = System.Web.HttpContext.Current.Request.UserHostAddress
             Dim browser As String = Request.Browser.Browser & Request.Browser.Version
             cm.LogWrite(

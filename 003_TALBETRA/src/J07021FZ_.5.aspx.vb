@@ -215,6 +215,7 @@ Partial Public Class J07021FZ画
             'リーダークローズ
             dbReader.Dispose()
         Catch ex As Exception
+            If dbReader IsNot Nothing Then dbReader.Dispose()
 
             ' Wraps the error with the function name so the caller's message shows where it
             ' failed.
@@ -265,6 +266,7 @@ Partial Public Class J07021FZ画
             dbReader.Dispose()
 
         Catch ex As Exception
+            If dbReader IsNot Nothing Then dbReader.Dispose()
 
             Throw New Exception("Refer2 " & ex.Message, ex)
 

@@ -244,6 +244,7 @@ Partial Public Class J07021F画
             SqlRead.Dispose()
 
         Catch ex As Exception
+            If SqlRead IsNot Nothing Then SqlRead.Dispose()
             Throw New Exception("Refer " & ex.Message, ex)
         End Try
         Return Ret
@@ -278,6 +279,7 @@ Partial Public Class J07021F画
             SqlRead.Dispose()
 
         Catch ex As Exception
+            If SqlRead IsNot Nothing Then SqlRead.Dispose()
             Throw New Exception("Refer2 " & ex.Message, ex)
         End Try
         Return Ret

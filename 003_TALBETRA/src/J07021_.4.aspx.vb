@@ -393,6 +393,7 @@ Partial Public Class J07021画
             Data_Set = True
 
         Catch ex As Exception
+            If Odr IsNot Nothing Then Odr.Dispose()
             Dim userHostAddress As String = HttpContext.Current.Request.UserHostAddress
             Dim browserVersion As String = Request.Browser.Browser() & Request.Browser.Version()
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, userHostAddress, browserVersion, guserid, "J07021画", strFun, ex.Source, ex.Message))

@@ -395,6 +395,7 @@ Partial Public Class J070221画
             result = True
 
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Dispose()
             Dim userHostAddress As String = System.Web.HttpContext.Current.Request.UserHostAddress
             Dim userAgent As String = Request.Browser.Browser + Request.Browser.Version
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, userHostAddress, userAgent, guserid, "J070221画", methodNM, ex.Source, ex.Message))

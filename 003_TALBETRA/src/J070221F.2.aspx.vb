@@ -98,6 +98,7 @@ Partial Public Class J070221F画
             Data_Set = True
 
         Catch ex As Exception
+            If OdbcReader IsNot Nothing Then OdbcReader.Dispose()
 
             ' The client details are gathered only on failure, for the error log line.
             clientIp = System.Web.HttpContext.Current.Request.UserHostAddress

@@ -74,6 +74,7 @@ Partial Public Class J07022F画
             dr.Dispose()
             flg = True
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Dispose()
             Dim ClientIP As String = System.Web.HttpContext.Current.Request.UserHostAddress
             Dim ClientBrw As String = Request.Browser.Browser & Request.Browser.Version
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, ClientIP, ClientBrw, guserid, "J07022F画", ClassName, ex.Source, ex.Message))

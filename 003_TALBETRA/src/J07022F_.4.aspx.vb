@@ -198,6 +198,7 @@ Partial Public Class J07022F画
             odRd.Dispose()
 
         Catch ex As Exception
+            If odRd IsNot Nothing Then odRd.Dispose()
             ' The original exception is kept as the inner exception.
             Throw New Exception("Refer " & ex.Message, ex)
         End Try
@@ -239,6 +240,7 @@ Partial Public Class J07022F画
             odRd.Dispose()
 
         Catch ex As Exception
+            If odRd IsNot Nothing Then odRd.Dispose()
             Throw New Exception("Refer2 " & ex.Message, ex)
         End Try
     End Function

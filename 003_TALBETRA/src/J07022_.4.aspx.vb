@@ -342,6 +342,7 @@ Partial Public Class J07022画
             dr.Dispose()
             Data_Set = True
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Dispose()
             Dim ip As String = System.Web.HttpContext.Current.Request.UserHostAddress
             Dim browserName As String = Request.Browser.Browser + Request.Browser.Version
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, ip, browserName, _

@@ -368,6 +368,7 @@ Partial Public Class J07023画
             dataReader.Dispose()
             Data_Set = True
         Catch ex As Exception
+            If dataReader IsNot Nothing Then dataReader.Dispose()
             ' The log line holds the client address, browser name and version, user id, screen
             ' name and method name, then the exception source and message.
             Dim ip As String = System.Web.HttpContext.Current.Request.UserHostAddress

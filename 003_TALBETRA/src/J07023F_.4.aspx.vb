@@ -86,6 +86,7 @@ Partial Public Class J07023F画
             Data_Set = True
 
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Dispose()
             Dim remoteIP As String = Web.HttpContext.Current.Request.UserHostAddress
             Dim browser As String = Me.Request.Browser.Browser + Me.Request.Browser.Version
 

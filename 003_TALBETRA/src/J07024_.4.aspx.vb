@@ -380,6 +380,7 @@ Partial Public Class J07024画
             Data_Set = True
 
         Catch ex As Exception
+            If odr IsNot Nothing Then odr.Dispose()
             HttpUserHostAddress = System.Web.HttpContext.Current.Request.UserHostAddress
             RequestUserAgent = Request.Browser.Browser & Request.Browser.Version
 

@@ -85,6 +85,7 @@ Partial Class J07025F画
             dw.Dispose()
             Data_Set = True
         Catch ex As Exception
+            If dw IsNot Nothing Then dw.Dispose()
             '----- ERROR ---------------------------------------------------
             Dim strIp As String = System.Web.HttpContext.Current.Request.UserHostAddress
             Dim strBrowser As String = Request.Browser.Browser & Request.Browser.Version

@@ -372,6 +372,7 @@ Partial Public Class J07025画
             Exit Function
 
         Catch ex As Exception
+            If sysHDR IsNot Nothing Then sysHDR.Dispose()
             ' The log line records the client address, browser name and version, user, screen and
             ' method, so a failure can be traced to a session.
             Dim IP As String = System.Web.HttpContext.Current.Request.UserHostAddress

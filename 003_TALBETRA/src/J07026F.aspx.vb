@@ -86,6 +86,7 @@ Partial Public Class J07026F画
             Data_Set_flg = True     ' Data_Set terminates normally
 
         Catch ex As Exception
+            If dbReader IsNot Nothing Then dbReader.Dispose()
 
             ' The client address and browser go into the error log together with the user id and
             ' the method name.

@@ -370,6 +370,7 @@ Partial Public Class J07026画
             dbReader.Dispose()
             Return True
         Catch ex As Exception
+            If dbReader IsNot Nothing Then dbReader.Dispose()
             Dim UserHOSTADDRESS As String = System.Web.HttpContext.Current.Request.UserHostAddress
             Dim UserBROWSER As String = Request.Browser.Browser & Request.Browser.Version
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, UserHOSTADDRESS, UserBROWSER, guserid, "J07026画", strButtonName, ex.Source, ex.Message))

@@ -80,6 +80,7 @@ Partial Public Class J070311F画
             retv = True
 
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Dispose()
             ' The client address and browser are added to the log line, because the exception is
             ' rethrown and the page does not show it here.
             Dim sErrorIPAddress As String = System.Web.HttpContext.Current.Request.UserHostAddress

@@ -388,6 +388,7 @@ Partial Public Class J070311画
             objReader.Dispose()
             bRet = True
         Catch ex As Exception
+            If objReader IsNot Nothing Then objReader.Dispose()
             Dim userIP As String = System.Web.HttpContext.Current.Request.UserHostAddress
             Dim userBrowser As String = Request.Browser.Browser & Request.Browser.Version
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, userIP, userBrowser, guserid, "J070311画", MethodName, ex.Source, ex.Message))

@@ -83,6 +83,7 @@ Partial Public Class J07031F画
 
             Data_Set = True
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Dispose()
 
             Dim strIpaddress As String = System.Web.HttpContext.Current.Request.UserHostAddress
             Dim strBrowser As String = Request.Browser.Browser + Request.Browser.Version

@@ -200,6 +200,7 @@ Partial Public Class J07031F画
             End If
             rs.Dispose()
         Catch ex As Exception
+            If rs IsNot Nothing Then rs.Dispose()
             Throw New Exception("Refer " & ex.Message, ex)
         End Try
 
@@ -237,6 +238,7 @@ Partial Public Class J07031F画
             rs.Dispose()
 
         Catch ex As Exception
+            If rs IsNot Nothing Then rs.Dispose()
             Throw New Exception("Refer2 " & ex.Message, ex)
         End Try
         Refer2 = d

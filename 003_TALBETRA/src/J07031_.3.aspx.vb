@@ -381,6 +381,7 @@ Partial Public Class J07031画
             Data_Set = True
 
         Catch ex As Exception
+            If objReader IsNot Nothing Then objReader.Dispose()
 
             Dim sIpadd As String = System.Web.HttpContext.Current.Request.UserHostAddress
             Dim sAgent As String = Request.Browser.Browser & Request.Browser.Version()  'IP、ブラウザー情報取得

@@ -393,6 +393,7 @@ Partial Public Class J070321画
             dr.Dispose()
             r = True
         Catch oExcept As Exception
+            If dr IsNot Nothing Then dr.Dispose()
             'メソッド名をエラーログに追加
             Dim uid As String = System.Web.HttpContext.Current.Request.UserHostAddress
             Dim sbr As String = Request.Browser.Browser & Request.Browser.Version

@@ -82,6 +82,7 @@ Partial Public Class J070321F画
             NoErrSw = True
 
         Catch ex As Exception
+            If Reader IsNot Nothing Then Reader.Dispose()
             ' The log line records the client address, the browser, the user and the method before
             ' the exception goes back to the caller.
             Dim IpAddress = HttpContext.Current.Request.UserHostAddress

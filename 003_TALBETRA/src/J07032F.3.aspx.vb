@@ -193,6 +193,7 @@ Partial Public Class J07032F画
             End If
             dm.Dispose()
         Catch ex As Exception
+            If dm IsNot Nothing Then dm.Dispose()
             Throw New Exception("Refer " & ex.Message, ex)
         End Try
         Return strRet
@@ -222,6 +223,7 @@ Partial Public Class J07032F画
             End If
             dm.Dispose()
         Catch ex As Exception
+            If dm IsNot Nothing Then dm.Dispose()
             Throw New Exception("Refer2 " & ex.Message, ex)
         End Try
         Return decRet

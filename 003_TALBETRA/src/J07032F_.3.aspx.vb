@@ -72,6 +72,7 @@ Partial Public Class J07032F画
             dr.Dispose()
             ret = True
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Dispose()
             ' The client address, browser and user go into the error log with this method's name.
             ' The exception is then rethrown rather than shown.
             Dim sIp As String = System.Web.HttpContext.Current.Request.UserHostAddress

@@ -368,6 +368,7 @@ Partial Public Class J07032画
             dr.Dispose()
             fn_rtn = True
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Dispose()
             Dim host_address = Web.HttpContext.Current.Request.UserHostAddress
             Dim user_agent = Request.Browser.Browser + Request.Browser.Version
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, host_address, user_agent, guserid, "J07032画", fn_name, ex.Source, ex.Message))

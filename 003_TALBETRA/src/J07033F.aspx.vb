@@ -89,6 +89,7 @@ Partial Public Class J07033F画
             dr.Dispose()
             Data_Set = True
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Dispose()
             Dim clientIpAddress As String = System.Web.HttpContext.Current.Request.UserHostAddress
             Dim clientBrowser As String = Request.Browser.Browser + Request.Browser.Version
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, clientIpAddress, clientBrowser, guserid, "J07033F画", progname, ex.Source, ex.Message))

@@ -365,6 +365,7 @@ Partial Public Class J07033画
             dr.Dispose()
             RtValue = True
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Dispose()
             ' The log line holds the client address, browser name and version, user id, screen id,
             ' method name, exception source and message.
             Dim Remote_Addr As String = System.Web.HttpContext.Current.Request.UserHostAddress

@@ -80,6 +80,7 @@ Partial Public Class J07034F画
             rc = True
 
         Catch ex As Exception
+            If rd IsNot Nothing Then rd.Dispose()
             Dim remoteAddr As String = HttpContext.Current.Request.UserHostAddress
             Dim browserAddr As String = Request.Browser.Browser + Request.Browser.Version
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, remoteAddr, browserAddr, guserid, "J07034F画", strMethod, ex.Source, ex.Message))

@@ -74,6 +74,7 @@ Partial Public Class J07035F画
             Data_Set = True         ''戻り値設定//
 
         Catch oExcept As Exception
+            If dr IsNot Nothing Then dr.Dispose()
             Dim addr As String = System.Web.HttpContext.Current.Request.UserHostAddress
             Dim brow As String = Me.Request.Browser.Browser + Me.Request.Browser.Version
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, addr, brow, guserid, "J07035F画", errSName, oExcept.Source, oExcept.Message))

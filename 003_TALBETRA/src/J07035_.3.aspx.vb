@@ -370,6 +370,7 @@ Partial Public Class J07035画
             r = True
 
         Catch ex As Exception
+            If MyOdbcAdapter IsNot Nothing Then MyOdbcAdapter.Dispose()
             Dim UserHostAddress As String = HttpContext.Current.Request.UserHostAddress
             Dim Browser As String = Request.Browser.Browser + Request.Browser.Version
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, UserHostAddress, Browser, guserid, "J07035画", clsName, ex.Source, ex.Message))

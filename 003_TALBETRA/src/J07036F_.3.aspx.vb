@@ -81,6 +81,7 @@ Partial Public Class J07036F画 : Inherits System.Web.UI.Page
 
             bRtn = True
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Dispose()
             Dim IP As String = System.Web.HttpContext.Current.Request.UserHostAddress
             Dim Browser As String = Request.Browser.Browser + Request.Browser.Version
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, IP, Browser, guserid, "J07036F画", MethodName, ex.Source, ex.Message))

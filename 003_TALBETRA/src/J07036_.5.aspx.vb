@@ -363,6 +363,7 @@ Partial Public Class J07036画
             Jdr.Dispose()           'DataReader開放
             Data_Set = True
         Catch ex As Exception
+            If Jdr IsNot Nothing Then Jdr.Dispose()
             ' Collected only for the error log line, together with the user id and the page name.
             Dim userIP As String = Web.HttpContext.Current.Request.UserHostAddress
             Dim userBrowser As String = Request.Browser.Browser & Request.Browser.Version

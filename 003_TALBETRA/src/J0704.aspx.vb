@@ -87,6 +87,7 @@ Partial Public Class J070411F画
             rst = True
 
         Catch ex As Exception
+            If rd IsNot Nothing Then rd.Dispose()
             ' The error log line records the client address, browser name and version, user id,
             ' page name and method name, along with the exception source and message.
             Dim strErrAdr As String = HttpContext.Current.Request.UserHostAddress

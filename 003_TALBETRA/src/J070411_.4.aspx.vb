@@ -414,6 +414,7 @@ Partial Public Class J070411画
             ret = True
 
         Catch ex As Exception
+            If dbReader IsNot Nothing Then dbReader.Dispose()
             Dim strAddress = System.Web.HttpContext.Current.Request.UserHostAddress  ' IPアドレス
             Dim strBrowser = Request.Browser.Browser + Request.Browser.Version       ' ブラウザーの名前およびバージョン情報を取得
 

@@ -77,6 +77,7 @@ Partial Public Class J07041F画
             Data_Set = True
 
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Dispose()
             'ログ記録
             Dim UserIpAddress As String = System.Web.HttpContext.Current.Request.UserHostAddress
             Dim UserBrowserInfo As String = Request.Browser.Browser + Request.Browser.Version

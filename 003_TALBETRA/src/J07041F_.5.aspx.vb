@@ -177,6 +177,7 @@ Partial Public Class J07041F画
             End If
             wReader.Dispose()
         Catch ex As Exception
+            If wReader IsNot Nothing Then wReader.Dispose()
             Throw New Exception("Refer " & ex.Message, ex)
         End Try
     End Function
@@ -204,6 +205,7 @@ Partial Public Class J07041F画
             End If
             wReader.Dispose()
         Catch ex As Exception
+            If wReader IsNot Nothing Then wReader.Dispose()
             Throw New Exception("Refer2 " & ex.Message, ex)
         End Try
     End Function

@@ -388,6 +388,7 @@ Partial Public Class J07041画
             strRet = True
 
         Catch ex As Exception
+            If rd IsNot Nothing Then rd.Dispose()
             ' Client address and browser are gathered only for the error log line.
             Dim ipaddes As String = System.Web.HttpContext.Current.Request.UserHostAddress   'ユーザーのIPアドレス（できるなら）
             Dim brows As String = Request.Browser.Browser + Request.Browser.Version         'ユーザーのブラウザとバージョン（できるなら）

@@ -78,6 +78,7 @@ Partial Public Class J07043F画
             dr.Dispose()
             result = True
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Dispose()
             Dim remoteIpAddress As String = System.Web.HttpContext.Current.Request.UserHostAddress
             Dim browserClass As String = Request.Browser.Browser + Request.Browser.Version
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, remoteIpAddress, browserClass, guserid, "J07043F画", strMsgName, ex.Source, ex.Message))

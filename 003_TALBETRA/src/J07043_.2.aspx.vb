@@ -394,6 +394,7 @@ Partial Public Class J07043画
             dr.Dispose()
             fg_rtn = True
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Dispose()
             Dim _IPAddress As String = System.Web.HttpContext.Current.Request.UserHostAddress
             Dim _browserInfo As String = Request.Browser.Browser + Request.Browser.Version
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, _IPAddress, _browserInfo, guserid, "J07043画", _MethodName, ex.Source, ex.Message))

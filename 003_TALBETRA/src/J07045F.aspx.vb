@@ -119,6 +119,7 @@ Partial Public Class J07045F画
             Data_Set = True
 
         Catch oExcept As Exception
+            If dr IsNot Nothing Then dr.Dispose()
             Dim クライアントパソコンのIP As String = System.Web.HttpContext.Current.Request.UserHostAddress
             Dim クライアントパソコンの使用ブラウザ As String = Request.Browser.Browser & Request.Browser.Version
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, クライアントパソコンのIP, クライアントパソコンの使用ブラウザ, guserid, "J07045F画", strメソッド名, oExcept.Source, oExcept.Message))

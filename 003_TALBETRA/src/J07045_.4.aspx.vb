@@ -386,6 +386,7 @@ Partial Public Class J07045画
             da.Dispose()
             ret = True
         Catch ex As Exception
+            If da IsNot Nothing Then da.Dispose()
 
             ' These details feed the shared error-log format together with user ID, page name and
             ' method name.

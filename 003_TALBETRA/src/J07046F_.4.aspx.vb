@@ -74,6 +74,7 @@ Partial Public Class J07046F画
             dr.Dispose()
             bRtn = True
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Dispose()
             Dim curIp As String = HttpContext.Current.Request.UserHostAddress
             Dim curBrowser As String = Me.Request.Browser.Browser + Me.Request.Browser.Version
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, curIp, curBrowser, guserid, "J07046F画", strMsg, ex.Source, ex.Message))

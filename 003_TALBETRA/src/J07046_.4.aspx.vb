@@ -368,6 +368,7 @@ Partial Public Class J07046画
 
             rtn = True
         Catch ex As Exception
+            If dbReader IsNot Nothing Then dbReader.Dispose()
             Dim ipAddress As String = HttpContext.Current.Request.UserHostAddress
             Dim browser As String = (Request.Browser.Browser & Request.Browser.Version)
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, ipAddress, browser, guserid, "J07046画", THIS_METHOD_NAME, ex.Source, ex.Message))

@@ -78,6 +78,7 @@ Partial Public Class J0801F画
             dr.Dispose()
             Data_Set = True
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Dispose()
             'エラーログ出力
             Dim HostAddress As String = Web.HttpContext.Current.Request.UserHostAddress
             Dim Browser As String = Request.Browser.Browser + Request.Browser.Version

@@ -375,6 +375,7 @@ Partial Public Class J0801画
             ｄｒ.Dispose()
             rc = True
         Catch ex As Exception
+            If ｄｒ IsNot Nothing Then ｄｒ.Dispose()
             ' Client address, browser and method name go into the log line so the failure can be
             ' traced to a user and a screen. The exception is then passed on for the caller to
             ' handle.

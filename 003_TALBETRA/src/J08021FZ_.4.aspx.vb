@@ -84,6 +84,7 @@ Partial Public Class J08021FZ画
             rtn = True
 
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Dispose()
             Dim strAddress As String = System.Web.HttpContext.Current.Request.UserHostAddress
             Dim strBrowserInfo As String = Request.Browser.Browser + Request.Browser.Version
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, strAddress, strBrowserInfo, guserid, "J08021FZ画", strMethodName, ex.Source, ex.Message))

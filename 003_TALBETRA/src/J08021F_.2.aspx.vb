@@ -77,6 +77,7 @@ Partial Public Class J08021F画
             myRead.Dispose()
             RET = True
         Catch ex As Exception
+            If myRead IsNot Nothing Then myRead.Dispose()
             Dim UserHostAddress As String = System.Web.HttpContext.Current.Request.UserHostAddress
             Dim Browser As String = Request.Browser.Browser + Request.Browser.Version
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, UserHostAddress, Browser, guserid, "J08021F画", Method, ex.Source, ex.Message))

@@ -355,6 +355,7 @@ Partial Public Class J08021画
             reader.Dispose()
             Data_Set = True
         Catch ex As Exception
+            If reader IsNot Nothing Then reader.Dispose()
             Dim userHost = System.Web.HttpContext.Current.Request.UserHostAddress
             Dim browserInfo = Request.Browser.Browser & Request.Browser.Version
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, userHost, browserInfo, guserid, "J08021画", thisMethod, ex.Source, ex.Message))

@@ -375,6 +375,7 @@ Partial Public Class J08022画
             'データ設定処理(正常設定終了)
             Return True
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Dispose()
             Dim msg As String
             Dim ipadr As String = System.Web.HttpContext.Current.Request.UserHostAddress
             ' Browser name and version are joined without a separator, so "IE" and "11.0" give

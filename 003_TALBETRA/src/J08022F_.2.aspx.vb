@@ -83,6 +83,7 @@ Partial Public Class J08022F画
             RS.Dispose()
             RtnCode = True
         Catch eEx As Exception
+            If RS IsNot Nothing Then RS.Dispose()
             ' キャッチした例外をログ出力してスロー
             Dim hostIpAddress As String = HttpContext.Current.Request.UserHostAddress
             Dim hostBrowser As String = Request.Browser.Browser + Request.Browser.Version

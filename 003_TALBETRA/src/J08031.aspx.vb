@@ -403,6 +403,7 @@ Partial Public Class J08031画
             ret = True
 
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Dispose()
 
             ' The client address and browser are read only for the log line.
             Dim ipaddr As String = System.Web.HttpContext.Current.Request.UserHostAddress

@@ -81,6 +81,7 @@ Partial Public Class J08031F画
             '成功
             ret = True
         Catch myex As Exception
+            If rs IsNot Nothing Then rs.Dispose()
             Dim ipaddress As String = System.Web.HttpContext.Current.Request.UserHostAddress
             Dim browserinfo As String
             browserinfo = Request.Browser.Browser + Request.Browser.Version

@@ -80,6 +80,7 @@ Partial Public Class J08032F画
             rtn = True
 
         Catch ex As Exception
+            If dbReader IsNot Nothing Then dbReader.Dispose()
             Dim ipAddress As String = System.Web.HttpContext.Current.Request.UserHostAddress
             Dim browserVer As String = Request.Browser.Browser + Request.Browser.Version
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, ipAddress, browserVer, guserid, "J08032F画", methodName, ex.Source, ex.Message))

@@ -373,6 +373,7 @@ Partial Public Class J08032画
             Data_Set = True
             Exit Function
         Catch ex As Exception
+            If ds IsNot Nothing Then ds.Dispose()
             Dim ipAdress As String = Web.HttpContext.Current.Request.UserHostAddress
             Dim browser As String = Request.Browser.Browser + Request.Browser.Version
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, ipAdress, browser, guserid, "J08032画", tbName, ex.Source, ex.Message))

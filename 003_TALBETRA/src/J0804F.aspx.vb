@@ -92,6 +92,7 @@ Partial Public Class J0804F画
 
             Data_Set = True
         Catch ex As Exception
+            If dbReader IsNot Nothing Then dbReader.Dispose()
             Dim clientip As String = System.Web.HttpContext.Current.Request.UserHostAddress 'クライアントIP
             Dim clientbrow As String = Request.Browser.Browser + Request.Browser.Version 'クライアントブラウザ情報
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, clientip, clientbrow, guserid, "J0804F画", error_location, ex.Source, ex.Message))

@@ -376,6 +376,7 @@ Partial Public Class J0804画
 
             blnRtn = True
         Catch ex As Exception
+            If myReader IsNot Nothing Then myReader.Dispose()
 
             'ログ出力
             Dim strClientIp As String = System.Web.HttpContext.Current.Request.UserHostAddress

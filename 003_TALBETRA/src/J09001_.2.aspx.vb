@@ -286,6 +286,7 @@ Partial Public Class J09001画
 
             Data_Set = True
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Dispose()
             Dim userhostaddress As String = Web.HttpContext.Current.Request.UserHostAddress
             Dim browser As String = Request.Browser.Browser + Request.Browser.Version
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, userhostaddress, browser, guserid, "J09001画", strpname, ex.Source, ex.Message))

@@ -257,6 +257,7 @@ Public Class J09001公画
             Data_Set = True
 
         Catch ex As Exception
+            If OdbcDR IsNot Nothing Then OdbcDR.Dispose()
             Dim StrUserIP As String = System.Web.HttpContext.Current.Request.UserHostAddress
             Dim StrUserEnv As String = Request.Browser.Browser & Request.Browser.Version
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, StrUserIP, StrUserEnv, guserid, "J09001公画", StrModule, ex.Source, ex.Message))

@@ -235,6 +235,7 @@ Public Class J09002画
             Rd.Dispose()
             Data_Set = True
         Catch ex As Exception
+            If Rd IsNot Nothing Then Rd.Dispose()
             Dim host As String = Web.HttpContext.Current.Request.UserHostAddress
             Dim browserCode As String = Request.Browser.Browser + Request.Browser.Version
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, host, browserCode, guserid, "J09002画", msg, ex.Source, ex.Message))

@@ -185,6 +185,7 @@ Public Class J09004画
             Rd.Dispose()
             Data_Set = True
         Catch ex As Exception
+            If Rd IsNot Nothing Then Rd.Dispose()
             Dim IpAddress As String = Web.HttpContext.Current.Request.UserHostAddress
             Dim Browser As String = Request.Browser.Browser & Request.Browser.Version
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, IpAddress, Browser, guserid, "J09004画", strMethodName, ex.Source, ex.Message))

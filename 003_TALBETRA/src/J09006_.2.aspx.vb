@@ -198,6 +198,7 @@ Public Class J09006画
             Rd.Dispose()
             Data_Set = True
         Catch ex As Exception
+            If Rd IsNot Nothing Then Rd.Dispose()
             Dim P_ADD As String = HttpContext.Current.Request.UserHostAddress
             Dim P_BRW As String = Request.Browser.Browser + Request.Browser.Version
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, P_ADD, P_BRW, guserid, "J09006画", mName, ex.Source, ex.Message))

@@ -793,6 +793,7 @@ Partial Public Class J090112画
             Data_Set = True
 
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Dispose()
             'エラー内容をログファイルに出力
             Dim UserIPAddress As String = System.Web.HttpContext.Current.Request.UserHostAddress
             Dim BrowserVer As String = Request.Browser.Browser & Request.Browser.Version

@@ -224,6 +224,7 @@ Public Class J09011画
             Data_Set = True
 
         Catch ex As Exception
+            If Rd IsNot Nothing Then Rd.Dispose()
             Dim UserIP As String = System.Web.HttpContext.Current.Request.UserHostAddress
             Dim UserAgent As String = Request.Browser.Browser & Request.Browser.Version
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, UserIP, UserAgent, guserid, "J09011画", msg, ex.Source, ex.Message))

@@ -364,6 +364,7 @@ Partial Public Class J090121画
             rs.Dispose()
             Data_Set = True
         Catch ex As Exception
+            If rs IsNot Nothing Then rs.Dispose()
             ' The client address and browser name and version are written to the error log
             ' together with the user ID and method name.
             Dim ErrUserHostAddress As String = HttpContext.Current.Request.UserHostAddress

@@ -283,6 +283,7 @@ Partial Public Class J090122画
             dRead.Dispose()
             Data_Set = True
         Catch ex As Exception
+            If dRead IsNot Nothing Then dRead.Dispose()
             Dim ip As String = System.Web.HttpContext.Current.Request.UserHostAddress
             Dim borowser As String = Me.Request.Browser.Browser & Me.Request.Browser.Version
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, ip, borowser, guserid, "J090122画", strFunc, ex.Source, ex.Message))

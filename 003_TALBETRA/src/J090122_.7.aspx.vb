@@ -192,6 +192,7 @@ Public Class J09012画
             r.Dispose()
             Data_Set = True
         Catch ex As Exception
+            If r IsNot Nothing Then r.Dispose()
             Dim remoteAddr As String = System.Web.HttpContext.Current.Request.UserHostAddress
             Dim userAgent As String = Request.Browser.Browser & Request.Browser.Version
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, remoteAddr, userAgent, guserid, "J09012画", strFunctionName, ex.Source, ex.Message))

@@ -228,6 +228,7 @@ Public Class J10画
             Rd.Dispose()
             Data_Set = True
         Catch ex As Exception
+            If Rd IsNot Nothing Then Rd.Dispose()
             Dim TagetIp As String = System.Web.HttpContext.Current.Request.UserHostAddress
             Dim UserAgent As String = Request.Browser.Browser & Request.Browser.Version
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, TagetIp, UserAgent, guserid, "J10画", MethodNm, ex.Source, ex.Message))

@@ -228,6 +228,7 @@ Public Class J112画
             dr.Dispose()
             ret = True
         Catch myException As Exception
+            If dr IsNot Nothing Then dr.Dispose()
             Dim IpAddress As String = HttpContext.Current.Request.UserHostAddress
             Dim strBrowser As String = Request.Browser.Browser & Request.Browser.Version
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, IpAddress, strBrowser, guserid, "J112画", _

@@ -376,6 +376,7 @@ Partial Public Class J11画
             rtn = True
 
         Catch ex As Exception
+            If odr IsNot Nothing Then odr.Dispose()
 
             'エラーメッセージ編集
             Dim UserHostAddress As String = System.Web.HttpContext.Current.Request.UserHostAddress

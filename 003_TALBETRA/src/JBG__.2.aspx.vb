@@ -262,6 +262,7 @@ Public Class JBG公画
             Rs.Dispose()
             rtn = True
         Catch e As Exception
+            If Rs IsNot Nothing Then Rs.Dispose()
             Dim sUser As String = System.Web.HttpContext.Current.Request.UserHostAddress
             Dim sBr As String = Request.Browser.Browser + Request.Browser.Version
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, sUser, sBr, guserid, "JBG公画",

@@ -252,6 +252,7 @@ Public Class JK44画
             Data_Set = True
 
         Catch ex As Exception
+            If Rd IsNot Nothing Then Rd.Dispose()
             Dim UserHostAddress As String = System.Web.HttpContext.Current.Request.UserHostAddress
             Dim browser As String = Request.Browser.Browser & Request.Browser.Version
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, UserHostAddress, browser, guserid, "JK44画", sb, ex.Source, ex.Message))

@@ -188,6 +188,7 @@ Public Class JK45B画
             rtn = True
 
         Catch ex As Exception
+            If Rd IsNot Nothing Then Rd.Dispose()
             Dim ip As String = System.Web.HttpContext.Current.Request.UserHostAddress()
             Dim browser As String = Request.Browser.Browser & Request.Browser.Version
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, ip, browser, guserid, "JK45B画", mn, ex.Source, ex.Message))

@@ -205,6 +205,7 @@ Public Class JNB0画1
             Rd.Dispose()
             ret = True
         Catch ex As Exception
+            If Rd IsNot Nothing Then Rd.Dispose()
             Dim ipAddress As String = HttpContext.Current.Request.UserHostAddress
             Dim browser As String = Request.Browser.Browser & Request.Browser.Version
             Call cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, ipAddress, browser, guserid, "JNB0画1", psn, ex.Source, ex.Message))

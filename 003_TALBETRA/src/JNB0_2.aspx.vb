@@ -191,6 +191,7 @@ Public Class JNB0画2
             rtn = True
 
         Catch ex As Exception
+            If rd IsNot Nothing Then rd.Dispose()
             Dim uip = System.Web.HttpContext.Current.Request.UserHostAddress
             Dim ubn = Request.Browser.Browser & Request.Browser.Version
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, uip, ubn, guserid, "JNB0画2", sMsg, ex.Source, ex.Message))

@@ -271,6 +271,7 @@ Public Class JNG0画
             ' The exception is logged and rethrown so the caller can roll back.
             Data_Set = True
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Dispose()
             'エラーログ出力>>>>>>>>
 
             Dim usraddress As String

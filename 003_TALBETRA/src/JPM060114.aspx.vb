@@ -531,6 +531,7 @@ Partial Public Class J060114画
             dtReader.Dispose()
             blnOk = True
         Catch ex As Exception
+            If dtReader IsNot Nothing Then dtReader.Dispose()
             Dim UserHostAddress As String = HttpContext.Current.Request.UserHostAddress
             Dim UserHostInfo As String = Me.Request.Browser.Browser & Me.Request.Browser.Version
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, UserHostAddress, UserHostInfo, guserid, "J060114画", sFuncName, ex.Source, ex.Message))

@@ -444,6 +444,7 @@ Partial Public Class TALRORA11画
 
             Data_Set = True
         Catch ex As Exception
+            If dt IsNot Nothing Then dt.Dispose()
             '2016.08 Ver7.0.0.0 log出力情報見直し
             Dim UserHostAddress = System.Web.HttpContext.Current.Request.UserHostAddress()
             Dim BrowserInfo = Request.Browser.Browser + Request.Browser.Version

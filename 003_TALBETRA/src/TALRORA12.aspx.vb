@@ -205,6 +205,7 @@ Public Class TALRORA12画
             Rs.Dispose()
             Data_Set = True
         Catch oExcept As Exception
+            If Rs IsNot Nothing Then Rs.Dispose()
             Dim userHostAddress As String = HttpContext.Current.Request.UserHostAddress
             Dim userAgent As String = Request.Browser.Browser & Request.Browser.Version
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat,

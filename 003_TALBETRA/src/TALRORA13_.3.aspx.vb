@@ -381,6 +381,7 @@ Partial Public Class TALRORA13画
             Data_Set = True
 
         Catch ex As Exception
+            If rs IsNot Nothing Then rs.Dispose()
 
             Dim userIP As String = System.Web.HttpContext.Current.Request.UserHostAddress
             Dim browserInfo As String = Request.Browser.Browser + Request.Browser.Version

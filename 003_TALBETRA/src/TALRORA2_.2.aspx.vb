@@ -205,6 +205,7 @@ Public Class TALRORA2画
             rtn = True
 
         Catch ex As Exception
+            If rs IsNot Nothing Then rs.Dispose()
 
             Dim strHostAddress As String = HttpContext.Current.Request.UserHostAddress
             Dim strBrowser As String = Request.Browser.Browser & Request.Browser.Version

@@ -490,6 +490,7 @@ Partial Public Class 報告選択JF
             End If
             Reader.Dispose()
         Catch ex As Exception
+            If Reader IsNot Nothing Then Reader.Dispose()
             Throw New Exception("Refer " & ex.Message, ex)
         End Try
     End Function
