@@ -1613,6 +1613,7 @@ Public Class ClsCheck
         Dim sql As String = ""
         Dim dt As New DataTable
         Dim val As Integer = 0
+        Dim blnConn As Boolean = False
         pItem = "sum(" & pItem & ")" + " as item"
         sql = "SELECT " & pItem & " FROM " & pTable
         If pCond <> "" Then
@@ -1622,16 +1623,18 @@ Public Class ClsCheck
 
         Try
             dbj.Connect()
+            blnConn = True
             myReader = dbj.ExecuteSql2(sql)
             If myReader.HasRows Then
                 myReader.Read()
                 Refer3 = myReader(0)
             End If
-            dbj.Disconnect()
-            myReader.Dispose()
         Catch ex As Exception
             Throw New Exception("Refer3 " & ex.Message, ex)
 
+        Finally
+            If Not myReader Is Nothing Then myReader.Dispose()
+            If blnConn Then dbj.Disconnect()
         End Try
     End Function
 

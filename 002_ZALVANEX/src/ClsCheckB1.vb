@@ -821,10 +821,11 @@ Public Class ClsCheckB1
                 myReader.Read()
                 If Not IsDBNull(myReader(0)) Then Refer3 = myReader(0)
             End If
-            dbFB.Disconnect()
-            myReader.Dispose()
         Catch ex As Exception
             Throw New Exception("Refer3 " + ex.Message, ex)
+        Finally
+            If Not myReader Is Nothing Then myReader.Dispose()
+            dbFB.Disconnect()
         End Try
     End Function
     ''' <summary>
@@ -852,10 +853,11 @@ Public Class ClsCheckB1
                 myReader.Read()
                 If Not IsDBNull(myReader(0)) Then Last = myReader(0)
             End If
-            dbFB.Disconnect()
-            myReader.Dispose()
         Catch ex As Exception
             Throw New Exception("Refer3 " + ex.Message, ex)
+        Finally
+            If Not myReader Is Nothing Then myReader.Dispose()
+            dbFB.Disconnect()
         End Try
     End Function
     ''' <summary>

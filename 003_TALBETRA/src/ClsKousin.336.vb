@@ -39,10 +39,11 @@ Partial Public Class ClsKousin
                 myReader.Read()
                 Refer5 = CInt(myReader(0))
             End If
-            db.Disconnect()
-            myReader.Dispose()
         Catch ex As Exception
             Throw New Exception("Refer5 " & ex.Message, ex)
+        Finally
+            If Not myReader Is Nothing Then myReader.Dispose()
+            db.Disconnect()
         End Try
 
     End Function

@@ -346,13 +346,13 @@ Partial Public Class JCHECK
                 g有無f3(98) = dr("FLG398")
                 g有無f3(99) = dr("FLG399")
             End If
-            odb.Disconnect()
-            dr.Dispose()
         Catch ex As Exception
             ' Throw without an argument rethrows the exception with its stack trace intact. The
             ' caller may then see the arrays cleared or only partly filled.
             Throw
         Finally
+            If Not dr Is Nothing Then dr.Dispose()
+            odb.Disconnect()
         End Try
     End Sub
 

@@ -90,6 +90,7 @@ Partial Public Class JCHECK
 
         Dim ret As Boolean = False
         Dim odbcdb As New OdbcDbIf2
+        Dim odbcdr As OdbcDataReader = Nothing
 
         Dim DB_NAME As String = pPara(2)
         Dim SQLSTR As String = ""
@@ -105,7 +106,7 @@ Partial Public Class JCHECK
         Try
 
             odbcdb.Connect(DB_NAME, "kokuho", "YOUR_DB_PASSWORD", -1)
-            Dim odbcdr As OdbcDataReader = odbcdb.ExecuteSql2(SQLSTR, -1)
+            odbcdr = odbcdb.ExecuteSql2(SQLSTR, -1)
 
             If odbcdr.HasRows Then
                 If pKbn = 1 Then
@@ -121,11 +122,11 @@ Partial Public Class JCHECK
                 End If
             End If
 
-            odbcdb.Disconnect()
-            odbcdr.Dispose()
-
         Catch ex As Exception
             Throw New Exception("Exist " & ex.Message, ex)
+        Finally
+            If Not odbcdr Is Nothing Then odbcdr.Dispose()
+            odbcdb.Disconnect()
         End Try
 
         Return ret

@@ -1283,6 +1283,7 @@ Public Class JSUMM
         Dim rBool As Boolean = False        ''戻り値(0)
 
         Dim odbcDB As New OdbcDbIf2
+        Dim rDr As OdbcDataReader = Nothing
         ''DSNを設定
         Dim gDSN As String = pPara(2)
 
@@ -1300,7 +1301,7 @@ Public Class JSUMM
         Try
             odbcDB.Connect(gDSN, "kokuho", "kokuho", -1)
 
-            Dim rDr As OdbcDataReader = odbcDB.ExecuteSql2(strSQL, -1)
+            rDr = odbcDB.ExecuteSql2(strSQL, -1)
             If rDr.HasRows = True Then
                 If pKbn = 1 Then
                     rBool = True
@@ -1314,12 +1315,13 @@ Public Class JSUMM
                     rBool = True
                 End If
             End If
-            odbcDB.Disconnect()
-            rDr.Dispose()
         Catch ex As Exception
             ' The original exception is kept as the inner one, and its message is prefixed with
             ' "Exist".
             Throw New Exception("Exist " & ex.Message, ex)
+        Finally
+            If Not rDr Is Nothing Then rDr.Dispose()
+            odbcDB.Disconnect()
         End Try
         Return rBool
 
