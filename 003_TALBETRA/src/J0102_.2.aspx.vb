@@ -866,8 +866,6 @@ Public Class J0102画
             'J0102テーブル更新
             Data_Update(MainDB)
 
-            戻るボタン.OnClientClick = ""
-
             Dim kousinCls As New ClsKousin(MainDB)
             kousinCls.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
             kousinCls.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
@@ -877,6 +875,7 @@ Public Class J0102画
             Data_Set(MainDB)
 
             MainDB.CommitTransaction()
+            戻るボタン.OnClientClick = ""
             JMsgBox("データ登録", "入力したデータを登録しました。")
             '登録完了後、戻るボタンにフォーカスあてる
             戻るボタン.Focus()

@@ -389,9 +389,6 @@ Partial Public Class J01画2
             cn.Connect("kokuho", "kokuho", "kokuho", -1)       ''DB(kokuho)接続
             cn.BeginTransaction()       ''トランザクション開始
             Data_Update(cn)            ''[更]処理へ
-            ' An empty OnClientClick is the marker that 戻るボタン_Click reads to tell a saved record
-            ' from an unsaved one.
-            Me.戻るボタン.OnClientClick = "" '' Gobackボタン制御
             ' This step runs on the same connection and inside the same transaction as
             ' Data_Update, so a failure here also rolls back the figures.
             Dim au As New ClsKousin(cn) With {.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ, .gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, .gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ}
@@ -400,6 +397,9 @@ Partial Public Class J01画2
             ' the rows written in this transaction.
             Data_Set(cn)               ''再表示
             cn.CommitTransaction()      ''コミット
+            ' An empty OnClientClick is the marker that 戻るボタン_Click reads to tell a saved record
+            ' from an unsaved one.
+            Me.戻るボタン.OnClientClick = "" '' Gobackボタン制御
 
             'メッセージ出力
             JMsgBox("データ登録", "入力したデータを登録しました。")

@@ -576,8 +576,6 @@ Public Class J01公画
             'データベース更新　権限確認済みにも書込み
             Data_Update(db)
 
-            戻るボタン.OnClientClick = ""
-
             '共通計算サブルーチン実行
             Dim o As New ClsKousin(db)
             o.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
@@ -589,6 +587,7 @@ Public Class J01公画
             'データベース表示も書込み後
             Data_Set(db)
             db.CommitTransaction()
+            戻るボタン.OnClientClick = ""
             JMsgBox("データ登録", "入力したデータを登録しました。")
             戻るボタン.Focus()
             ' Finally still runs, so the connection is closed on success too.

@@ -936,7 +936,6 @@ Partial Public Class J03画
             '//データ更新
             Call Data_Update(cdb)
 
-            戻るボタン.OnClientClick = ""
             '更新チェック
             Dim kousin As New ClsKousin(cdb) With {.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ, .gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, .gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ}
             ' J03更 runs on cdb inside the open transaction, so its changes commit or roll back
@@ -949,6 +948,7 @@ Partial Public Class J03画
             ' Commit comes last so the update, J03更 and the reload form one unit. The reload reads
             ' inside the same transaction, so Gamen_Set stores the key just written as gupdchk(1).
             cdb.CommitTransaction() '//コミット
+            戻るボタン.OnClientClick = ""
 
             '結果メッセージ
             JMsgBox("データ登録", "入力したデータを登録しました。")

@@ -244,8 +244,6 @@ Partial Public Class J04画
 
             Data_Update(G)
 
-            戻るボタン.OnClientClick = ""
-
             Dim kousin As New ClsKousin(G)
             kousin.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
             kousin.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
@@ -254,6 +252,7 @@ Partial Public Class J04画
 
             Data_Set(G)
             G.CommitTransaction()
+            戻るボタン.OnClientClick = ""
             JMsgBox("データ登録", "入力したデータを登録しました。")
             戻るボタン.Focus()
         Catch ex As Exception

@@ -161,8 +161,6 @@ Partial Public Class J0501H画
             'データ更新処理
             Data_Update(dbHelper)
 
-            戻るボタン.OnClientClick = ""
-
             '実績有無表データ書き込み
 
             Dim cKousin As New ClsKousin(dbHelper)
@@ -179,6 +177,7 @@ Partial Public Class J0501H画
 
             ' The success message is raised only after the commit returns.
             dbHelper.CommitTransaction()
+            戻るボタン.OnClientClick = ""
             JMsgBox("データ登録", "入力したデータを登録しました。")
 
             戻るボタン.Focus()

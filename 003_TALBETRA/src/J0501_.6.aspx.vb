@@ -479,7 +479,6 @@ Partial Public Class J0501画
             Data_Update(odbc)
 
             '前の年度を更新
-            戻るボタン.OnClientClick = ""
             ' ClsKousin receives the same connection, so its update belongs to the open
             ' transaction.
             Dim ck As ClsKousin = New ClsKousin(odbc)
@@ -494,6 +493,7 @@ Partial Public Class J0501画
 
             'コミットする。
             odbc.CommitTransaction()
+            戻るボタン.OnClientClick = ""
 
             '完了メッセージ
             JMsgBox("データ登録", "入力したデータを登録しました。")

@@ -889,7 +889,6 @@ Public Class J0502H画
                 ' on this handler's connection, so the update, the ClsKousin step and the re-read
                 ' share one transaction.
                 Data_Update(db)
-                戻るボタン.OnClientClick = ""
                 Dim ko As New ClsKousin(db)
                 ko.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 ko.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
@@ -903,6 +902,7 @@ Public Class J0502H画
                 Call Data_Set(db)
 
                 db.CommitTransaction()
+                戻るボタン.OnClientClick = ""
                 Call JMsgBox("データ登録", "入力したデータを登録しました。")
                 戻るボタン.Focus()
             Catch ex As Exception

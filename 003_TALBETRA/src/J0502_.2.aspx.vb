@@ -720,7 +720,6 @@ Public Class J0502画
             '
             db.BeginTransaction()
             Call Data_Update(db)
-            戻るボタン.OnClientClick = ""
             'システム管理更新
             Dim cl As New ClsKousin(db)
             cl.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
@@ -730,6 +729,7 @@ Public Class J0502画
             'データ取得
             Call Data_Set(db)
             db.CommitTransaction()
+            戻るボタン.OnClientClick = ""
             '
             Call JMsgBox("データ登録", "入力したデータを登録しました。")
             '

@@ -125,9 +125,6 @@ Partial Public Class J05H画
                 odbc.Connect("kokuho", "kokuho", "kokuho", -1)
                 odbc.BeginTransaction()
                 Data_Update(odbc)
-                ' An empty OnClientClick is what 戻るボタン_Click reads as "saved". It then keeps the
-                ' JISY06 row instead of deleting it.
-                Me.戻るボタン.OnClientClick = ""
                 Dim kousin = New ClsKousin(odbc)
                 kousin.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kousin.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
@@ -135,6 +132,9 @@ Partial Public Class J05H画
                 kousin.J05H更(0)
                 Data_Set(odbc)
                 odbc.CommitTransaction()
+                ' An empty OnClientClick is what 戻るボタン_Click reads as "saved". It then keeps the
+                ' JISY06 row instead of deleting it.
+                Me.戻るボタン.OnClientClick = ""
                 JMsgBox("データ登録", "入力したデータを登録しました。")
                 Me.戻るボタン.Focus()
             Catch ex As Exception

@@ -387,7 +387,6 @@ Partial Public Class J05画
 
                 'データUPDATE
                 Data_Update(Odbc)
-                戻るボタン.OnClientClick = ""
                 ' ClsKousin gets the same connection, so its work is part of the open transaction.
                 Dim pK As New ClsKousin(Odbc)
                 pK.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
@@ -400,6 +399,7 @@ Partial Public Class J05画
 
                 'トランザクションコミット
                 Odbc.CommitTransaction()
+                戻るボタン.OnClientClick = ""
                 JMsgBox("データ登録", "入力したデータを登録しました。")
                 戻るボタン.Focus()
 

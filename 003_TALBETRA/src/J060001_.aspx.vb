@@ -49,7 +49,6 @@ Partial Public Class J06001Z画
                 new_cn.BeginTransaction()
                 'データ更新
                 Data_Update(new_cn)
-                戻るボタン.OnClientClick = ""
                 Dim k As New ClsKousin(new_cn)
                 k.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 k.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
@@ -61,6 +60,7 @@ Partial Public Class J06001Z画
                 ' Commit only after the update, ClsKousin and Data_Set, so all three succeed or
                 ' roll back together.
                 new_cn.CommitTransaction()
+                戻るボタン.OnClientClick = ""
                 JMsgBox("データ登録", "入力したデータを登録しました。")
                 'フォーカス
                 戻るボタン.Focus()

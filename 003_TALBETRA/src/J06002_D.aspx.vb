@@ -273,7 +273,6 @@ Partial Public Class J06002画
 
             '更新
             Data_Update(db1)
-            戻るボタン.OnClientClick = ""
 
             Kosin = New ClsKousin(db1)
             Kosin.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
@@ -285,6 +284,7 @@ Partial Public Class J06002画
             '再表示
             Data_Set(db1)
             db1.CommitTransaction()
+            戻るボタン.OnClientClick = ""
 
             JMsgBox("データ登録", "入力したデータを登録しました。")
             戻るボタン.Focus()

@@ -356,8 +356,6 @@ Partial Public Class J06003画
             'データセット
             Data_Update(db_main)
 
-            戻るボタン.OnClientClick = ""
-
             ' Runs inside the same transaction as the UPDATE statements, so its writes commit or
             ' roll back together with them.
             Dim cKousin As ClsKousin = New ClsKousin(db_main)
@@ -376,6 +374,7 @@ Partial Public Class J06003画
 
             ' Commit happens only after every step above has succeeded.
             db_main.CommitTransaction()
+            戻るボタン.OnClientClick = ""
 
             JMsgBox("データ登録", "入力したデータを登録しました。")
 

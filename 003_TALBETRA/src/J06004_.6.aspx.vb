@@ -214,8 +214,6 @@ Partial Public Class J06004画
             'データ更新
             Data_Update(cn)
 
-            戻るボタン.OnClientClick = "" 'ホームへ行くとき無条件で遷移する（データチェック無し）
-
             Dim cln As ClsKousin
             cln = New ClsKousin(cn)
             cln.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
@@ -231,6 +229,7 @@ Partial Public Class J06004画
 
             'コミット
             cn.CommitTransaction()
+            戻るボタン.OnClientClick = "" 'ホームへ行くとき無条件で遷移する（データチェック無し）
 
             JMsgBox("データ登録", "入力したデータを登録しました。")
             戻るボタン.Focus()

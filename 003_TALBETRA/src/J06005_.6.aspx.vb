@@ -401,8 +401,6 @@ Partial Public Class J06005画
             ' 更新処理
             Data_Update(cn)
 
-            戻るボタン.OnClientClick = ""
-
             'JISY07003AスキップレコードUPDATE処理
             Dim ckn As ClsKousin = New ClsKousin(cn)
             ' ClsKousin gets the same year, prefecture and insurer keys as the updates above, so
@@ -422,6 +420,7 @@ Partial Public Class J06005画
             ' The commit comes only after the reload. The success message is shown only if the
             ' commit returns.
             cn.CommitTransaction()
+            戻るボタン.OnClientClick = ""
 
             JMsgBox("データ登録", "入力したデータを登録しました。")
             戻るボタン.Focus()
@@ -498,7 +497,7 @@ Partial Public Class J06005画
         '******事業主体にしろ画面起動時の照会だけの場合にはログアウトしない*** end 20200525
         If 戻るボタン.OnClientClick = "" Then
             ' This branch runs when OnClientClick is empty, which 登録ボタン_Click sets after
-            ' Data_Update. The rows are kept and only the follow-up call and log entry are made.
+            ' the commit. The rows are kept and only the follow-up call and log entry are made.
             Dim cls_Gamen As ClsJan = New ClsJan()
             cls_Gamen.JS画(gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, 0, 1, 887)
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式６（５）", "")

@@ -420,9 +420,6 @@ Partial Public Class J06006画
             ' データの更新
             Data_Update(Db)
 
-            ' 戻るボタン使用不可（クリックイベント外し、非活性）
-            戻るボタン.OnClientClick = ""
-
             ' 入力報告更新処理
             Dim objKousin As New ClsKousin(Db)
             ' Identifies the report whose table 51 and 52 flags are set. These must match the keys
@@ -442,6 +439,8 @@ Partial Public Class J06006画
 
             ' コミット
             Db.CommitTransaction()
+            ' 戻るボタン使用不可（クリックイベント外し、非活性）
+            戻るボタン.OnClientClick = ""
 
             ' メッセージを表示し、確定項目に登録後のデータを表示する。
             JMsgBox("データ登録", "入力したデータを登録しました。")

@@ -689,8 +689,6 @@ Public Class J0600B画
 
             'レコードの登録
             Call Data_Update(objDB)
-            '戻る確認メッセージクリア
-            戻るボタン.OnClientClick = ""
 
             Dim cKousin As New ClsKousin(objDB)
             cKousin.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
@@ -704,6 +702,8 @@ Public Class J0600B画
 
             'トランザクションコミット
             objDB.CommitTransaction()
+            '戻る確認メッセージクリア
+            戻るボタン.OnClientClick = ""
 
             Call JMsgBox("データ登録", "入力したデータを登録しました。")
             戻るボタン.Focus()

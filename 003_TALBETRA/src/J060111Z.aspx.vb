@@ -702,7 +702,6 @@ Public Class J06011Z画
             ' Save, recalculation and reload share one connection and one transaction. The
             ' recalculation sees the saved values, and any failure undoes all three.
             Call Data_Update(db)
-            戻るボタン.OnClientClick = ""                           '戻るボタンの確認メッセージ削除
 
             Dim obj As ClsKousin = New ClsKousin(db)
             obj.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
@@ -715,6 +714,7 @@ Public Class J06011Z画
             Call Data_Set(db)
 
             db.CommitTransaction()                                  'COMMIT
+            戻るボタン.OnClientClick = ""                           '戻るボタンの確認メッセージ削除
 
             JMsgBox("データ登録", "入力したデータを登録しました。")
             戻るボタン.Focus()

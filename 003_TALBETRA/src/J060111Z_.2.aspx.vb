@@ -1011,8 +1011,7 @@ Public Class J060111Z画
             ' 更新処理
             '----------
             Data_Update(cnDB)
-            戻るボタン.OnClientClick = ""
-            ' Clearing OnClientClick above marks the record as saved, so 戻るボタン_Click takes the
+            ' Clearing OnClientClick after the commit marks the record as saved, so 戻るボタン_Click takes the
             ' recalculation path instead of deleting the row. The dependent recalculation for this
             ' year, prefecture and insurer runs on cnDB, inside the same transaction.
             Dim data_kousin As New ClsKousin(cnDB)
@@ -1027,6 +1026,7 @@ Public Class J060111Z画
             ' Commit comes after the re-read, so the displayed values and the new UPDCHK key both
             ' come from this transaction.
             cnDB.CommitTransaction()
+            戻るボタン.OnClientClick = ""
             JMsgBox("データ登録", "入力したデータを登録しました。")
             戻るボタン.Focus()
             Exit Sub

@@ -246,7 +246,6 @@ Partial Public Class J060111画
 
             ' データ登録
             Data_Update(Odbc)
-            戻るボタン.OnClientClick = ""
 
             ' The recalculation takes its key from these three fields, so they must be set before
             ' J060111更51 and J060111更52 are called.
@@ -261,6 +260,7 @@ Partial Public Class J060111画
             ' update and the recalculated totals.
             Data_Set(Odbc)
             Odbc.CommitTransaction()
+            戻るボタン.OnClientClick = ""
 
             JMsgBox("データ登録", "入力したデータを登録しました。")
             戻るボタン.Focus()

@@ -841,8 +841,6 @@ Public Class J060112Z画
             '更新処理
             Call Data_Update(db_exec)
 
-            戻るボタン.OnClientClick = ""
-
             ' ClsKousin is handed db_exec, so whatever it writes belongs to the same transaction.
             ' It runs after the update and before the reread.
             Dim db As New ClsKousin(db_exec)
@@ -857,6 +855,7 @@ Public Class J060112Z画
 
             'トランザクション終了
             db_exec.CommitTransaction()
+            戻るボタン.OnClientClick = ""
 
             ' Runs only after commit, so this alert means the data is stored.
             Call JMsgBox("データ登録", "入力したデータを登録しました。")

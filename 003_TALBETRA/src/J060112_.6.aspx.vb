@@ -262,8 +262,6 @@ Partial Public Class J060112画
 			'入力画面のデータを更新
 			Call Data_Update(db_sakusei)
 
-			戻るボタン.OnClientClick = ""
-
 			'更新が終わったらＪＩＳテーブルを作成し直す
 			Dim ClsKousin As New ClsKousin(db_sakusei)
 			ClsKousin.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
@@ -279,6 +277,7 @@ Partial Public Class J060112画
 			Call Data_Set(db_sakusei)
 
 			db_sakusei.CommitTransaction()
+			戻るボタン.OnClientClick = ""
 
 			' Shown only after the commit has succeeded.
 			Call JMsgBox("データ登録", "入力したデータを登録しました。")

@@ -857,8 +857,6 @@ Partial Public Class J060113Z画
                 'データUpdate
                 Call Data_Update(db)
 
-                戻るボタン.OnClientClick = ""
-
                 ' The back button's OnClientClick was just emptied. That setting persists in
                 ' ViewState, and 戻るボタン_Click relies on it: an empty value means the data was
                 ' saved, so the lock is released instead of the rows being deleted.
@@ -877,6 +875,7 @@ Partial Public Class J060113Z画
                 ' Commit only after Data_Set(db) has reread the row inside the transaction. The
                 ' screen and the token pair then reflect the saved and recalculated values.
                 db.CommitTransaction()
+                戻るボタン.OnClientClick = ""
 
                 Call JMsgBox("データ登録", "入力したデータを登録しました。")
 

@@ -264,8 +264,6 @@ Partial Public Class J060113画
             '各テーブル更新処理
             Data_Update(db1)
 
-            戻るボタン.OnClientClick = ""
-
             ' kc is handed db1 and gets the same year, prefecture and insurer keys as the update,
             ' so the summaries are built for the row just saved.
             Dim kc As New ClsKousin(db1)
@@ -284,6 +282,7 @@ Partial Public Class J060113画
             ' The commit comes after Data_Set, so the screen is redisplayed from inside the
             ' transaction. The success message is registered only once the commit has returned.
             db1.CommitTransaction()
+            戻るボタン.OnClientClick = ""
             JMsgBox("データ登録", "入力したデータを登録しました。")
 
             戻るボタン.Focus()

@@ -485,8 +485,6 @@ Partial Public Class J06011画
             'データベースをアップデート
             Data_Update(odbc)
 
-            戻るボタン.OnClientClick = ""
-
             ' The object is given the open connection and the same year, prefecture and insurer
             ' keys, and it is called before CommitTransaction.
             Dim ykosin As New ClsKousin(odbc)
@@ -501,6 +499,7 @@ Partial Public Class J06011画
 
             'トランザクションをコミットする
             odbc.CommitTransaction()
+            戻るボタン.OnClientClick = ""
 
             ' This message is registered only after the commit, so it is not shown when any step
             ' fails.

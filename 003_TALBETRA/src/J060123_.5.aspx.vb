@@ -313,7 +313,6 @@ Partial Public Class J060123画
                 '-----------------------------------------------------------------
                 Call Data_Update(db_access)
 
-                戻るボタン.OnClientClick = ""
                 ' Shares db_access, so these updates use the same connection as Data_Update and
                 ' Data_Set.
                 Dim bJikkou As ClsKousin = New ClsKousin(db_access) With {
@@ -332,6 +331,7 @@ Partial Public Class J060123画
 
                 'トランザクション終了
                 Call db_access.CommitTransaction()
+                戻るボタン.OnClientClick = ""
 
                 'メッセージ表示
                 Call JMsgBox("データ登録", "入力したデータを登録しました。")

@@ -801,7 +801,6 @@ Partial Public Class J060124画
                 ' Data_Update throws on a stamp conflict, so nothing below runs and the Catch
                 ' restores the stamps and rolls back.
                 Data_Update(db)
-                戻るボタン.OnClientClick = ""
 
                 '---------------------------------------------------------
                 '  2016/03 追加  108行目
@@ -822,6 +821,7 @@ Partial Public Class J060124画
 
                 'オートコミット
                 db.CommitTransaction()
+                戻るボタン.OnClientClick = ""
                 JMsgBox("データ登録", "入力したデータを登録しました。")
                 戻るボタン.Focus()
 

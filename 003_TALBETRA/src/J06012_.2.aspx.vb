@@ -813,7 +813,6 @@ Public Class J06012画
                 db.BeginTransaction()
 
                 Call Data_Update(db)
-                戻るボタン.OnClientClick = ""
 
                 'データ更新
                 Dim kousin2 As New ClsKousin(db)
@@ -829,6 +828,7 @@ Public Class J06012画
                 Call Data_Set(db)                               '再度日付連番をとりなおす
 
                 db.CommitTransaction()
+                戻るボタン.OnClientClick = ""
                 JMsgBox("データ登録", "入力したデータを登録しました。")
                 戻るボタン.Focus()
 

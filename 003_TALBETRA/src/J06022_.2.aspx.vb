@@ -822,7 +822,6 @@ Public Class J06022画
             db.BeginTransaction()
             'Data_Updateの戻りは見ない。
             Call Data_Update(db)
-            戻るボタン.OnClientClick = ""
             ClsKsn = New ClsKousin(db)
             ClsKsn.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ                       '年度
             ClsKsn.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ    '都道府県符 
@@ -832,6 +831,7 @@ Public Class J06022画
             Data_Set(db)
             'コミット
             db.CommitTransaction()
+            戻るボタン.OnClientClick = ""
             JMsgBox("データ登録", "入力したデータを登録しました。")
             '戻るボタンにフォーカス
             戻るボタン.Focus()

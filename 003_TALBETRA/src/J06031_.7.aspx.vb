@@ -394,8 +394,6 @@ Partial Public Class J06031画
 
                 Data_Update(objDBCA)
 
-                戻るボタン.OnClientClick = ""
-
                 ' The recalculation object is given the open connection, and it runs after
                 ' Data_Update and before the commit. If it throws, the edited figures are rolled
                 ' back with it.
@@ -418,6 +416,7 @@ Partial Public Class J06031画
                 ' The commit is reached only when every step above has finished without an
                 ' exception, and the success message comes only after it.
                 objDBCA.CommitTransaction()
+                戻るボタン.OnClientClick = ""
 
                 JMsgBox("データ登録", "入力したデータを登録しました。")
                 戻るボタン.Focus()

@@ -237,7 +237,6 @@ Partial Public Class J06032画
             odbc.Connect("kokuho", "kokuho", "kokuho", -1)
             odbc.BeginTransaction()
             Data_Update(odbc)
-            戻るボタン.OnClientClick = ""
             Dim wkKoushin As New ClsKousin(odbc)
             wkKoushin.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
             wkKoushin.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
@@ -247,6 +246,7 @@ Partial Public Class J06032画
 
             Data_Set(odbc)
             odbc.CommitTransaction()
+            戻るボタン.OnClientClick = ""
             JMsgBox("データ登録", "入力したデータを登録しました。")
             戻るボタン.Focus()
         Catch ex As Exception

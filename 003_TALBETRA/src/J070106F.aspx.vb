@@ -123,9 +123,6 @@ Partial Public Class J07016F画
             '更新処理
             Data_Update(cn)
 
-            '戻るボタン無効
-            戻るボタン.OnClientClick = ""
-
             '更新情報の更新 2015/04/15 ±±±±±±±±±±±±±±±±
             Dim kc As New ClsKousin(cn)
             kc.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
@@ -137,6 +134,8 @@ Partial Public Class J07016F画
             Call Data_Set(cn)
 
             cn.CommitTransaction()
+            '戻るボタン無効
+            戻るボタン.OnClientClick = ""
 
             JMsgBox("データ登録", "入力したデータを登録しました。")
             戻るボタン.Focus()
@@ -196,7 +195,7 @@ Partial Public Class J07016F画
         End If
 
         ' OnClientClick is kept in ViewState. It is empty only after a registration in this page's
-        ' life got past Data_Update. Then leaving just lowers the lock count, and any other exit
+        ' life was committed. Then leaving just lowers the lock count, and any other exit
         ' is treated as a cancel.
         If 戻るボタン.OnClientClick = "" Then
 

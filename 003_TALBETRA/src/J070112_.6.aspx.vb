@@ -178,8 +178,6 @@ Partial Public Class J070112画
 
             Data_Update(dbio)
 
-            戻るボタン.OnClientClick = ""
-
             ' ClsKousin gets the same dbio, so its work joins the open transaction and is
             ' committed or rolled back together with Data_Update and Data_Set.
             Dim NC As New ClsKousin(dbio) With {.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ, .gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, .gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ}
@@ -189,6 +187,7 @@ Partial Public Class J070112画
             ' The commit comes only after all three steps succeed. An exception in any of them
             ' skips it and reaches the rollback.
             dbio.CommitTransaction()
+            戻るボタン.OnClientClick = ""
 
             JMsgBox("データ登録", "入力したデータを登録しました。")
 
@@ -257,7 +256,7 @@ Partial Public Class J070112画
             Case "711A" : LogMsg = LogMsg + "　様式第７－１（その１－１０）" : Trbl = "FLG361"
             Case Else : LogMsg = LogMsg : Trbl = ""
         End Select
-        ' 登録ボタン_Click clears OnClientClick once Data_Update has run, and the property persists
+        ' 登録ボタン_Click clears OnClientClick once the save has committed, and the property persists
         ' across postbacks. An empty value here is therefore read as "a save was made", and any
         ' other value leads to the cancel path.
         If 戻るボタン.OnClientClick = "" Then

@@ -101,8 +101,6 @@ Partial Public Class J07013F画
 
             Call Data_Update(mdbINS)                    '更新処理呼び出し
 
-            戻るボタン.OnClientClick = ""
-
             'ＳＱＬ集約クラスのインスタンス生成
             Dim obj As New ClsKousin(mdbINS)
             obj.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ                            '集約クラスへ年度を設定
@@ -120,6 +118,7 @@ Partial Public Class J07013F画
 
             'コミット
             mdbINS.CommitTransaction()
+            戻るボタン.OnClientClick = ""
 
             Call JMsgBox("データ登録", "入力したデータを登録しました。")
 

@@ -219,8 +219,6 @@ Partial Public Class J07013画
             'データ更新
             Call Data_Update(cn)
 
-            戻るボタン.OnClientClick = ""
-
             '---------------------------------------------------------------------------
             Dim ttt As New ClsKousin(cn)
             ttt.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
@@ -233,6 +231,7 @@ Partial Public Class J07013画
 
             '　コミット
             cn.CommitTransaction()
+            戻るボタン.OnClientClick = ""
 
             JMsgBox("データ登録", "入力したデータを登録しました。")
             戻るボタン.Focus()

@@ -172,7 +172,6 @@ Partial Public Class J07016画
             udb.Connect("kokuho", "kokuho", "DB_PASSWORD_PLACEHOLDER", -1)
             udb.BeginTransaction()
             Data_Update(udb)
-            戻るボタン.OnClientClick = ""
 
             Dim CgetKS As New ClsKousin(udb)
             CgetKS.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
@@ -182,6 +181,7 @@ Partial Public Class J07016画
 
             Data_Set(udb)   '表示データセット
             udb.CommitTransaction()
+            戻るボタン.OnClientClick = ""
 
             JMsgBox("データ登録", "入力したデータを登録しました。")
             戻るボタン.Focus()

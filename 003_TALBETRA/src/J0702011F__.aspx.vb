@@ -86,8 +86,6 @@ Partial Public Class J070211F画
 
                 Call Data_Update(db) '入力した内容をＤＢに反映
 
-                戻るボタン.OnClientClick = ""
-
                 '○整合性データの作成
                 Dim ks As New ClsKousin(db) With {.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ, .gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, .gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ}
 
@@ -101,6 +99,7 @@ Partial Public Class J070211F画
                 ' Commit only after every step has succeeded; the success message is shown only on
                 ' this path.
                 db.CommitTransaction()
+                戻るボタン.OnClientClick = ""
                 Call JMsgBox("データ登録", "入力したデータを登録しました。")
                 戻るボタン.Focus()
 

@@ -106,9 +106,6 @@ Partial Public Class J07023F画
             'データ更新
             Data_Update(COdbcDbIf)
 
-            '戻るボタンのクリア
-            戻るボタン.OnClientClick = ""
-
             ' ClsKousin works on the same connection and transaction, so its writes commit or roll
             ' back together with the update above.
             Dim WD As New ClsKousin(COdbcDbIf)
@@ -124,6 +121,8 @@ Partial Public Class J07023F画
 
             'コミット
             COdbcDbIf.CommitTransaction()
+            '戻るボタンのクリア
+            戻るボタン.OnClientClick = ""
             ' Shown only after the commit. Any exception before this point skips it and goes to
             ' the rollback.
             JMsgBox("データ登録", "入力したデータを登録しました。")

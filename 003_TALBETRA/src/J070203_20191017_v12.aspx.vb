@@ -170,8 +170,6 @@ Partial Public Class J07023画
             'データの更新
             Data_Update(cn)
 
-            戻るボタン.OnClientClick = ""
-
             Dim K07023K As New ClsKousin(cn) With {
                     .gﾈﾝﾄﾞ = gﾈﾝﾄﾞ,
                     .gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ,
@@ -185,6 +183,7 @@ Partial Public Class J07023画
             Data_Set(cn)
 
             cn.CommitTransaction()
+            戻るボタン.OnClientClick = ""
 
             ' メッセージ出力
             JMsgBox("データ登録", "入力したデータを登録しました。")

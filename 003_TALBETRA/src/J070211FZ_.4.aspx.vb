@@ -120,7 +120,6 @@ Partial Public Class J070211FZ画
             'データ更新処理
             Data_Update(cn)
 
-            戻るボタン.OnClientClick = ""
             ' ClsKousin needs the year, prefecture and insurer set before the two calls.
             Dim wKousin As New ClsKousin(cn)            '20180414
             wKousin.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ                          '20180414
@@ -130,6 +129,7 @@ Partial Public Class J070211FZ画
             wKousin.J070211FZ更2(0, gskbn1)              '20180414
             Data_Set(cn)
             cn.CommitTransaction()
+            戻るボタン.OnClientClick = ""
             JMsgBox("データ登録", "入力したデータを登録しました。")
             戻るボタン.Focus()
 
@@ -217,7 +217,7 @@ Partial Public Class J070211FZ画
                 wFlg = ""
         End Select
 
-        ' An empty OnClientClick means 登録ボタン_Click got past Data_Update in this request. Otherwise
+        ' An empty OnClientClick means 登録ボタン_Click got past the commit in this request. Otherwise
         ' the exit counts as a cancel, and the report rows for this year, prefecture and insurer
         ' are deleted.
         If 戻るボタン.OnClientClick = "" Then

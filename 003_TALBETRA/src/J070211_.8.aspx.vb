@@ -157,7 +157,6 @@ Partial Public Class J070211画
                 odbc.Connect("kokuho", "kokuho", "kokuho", -1)
                 odbc.BeginTransaction()
                 Call Data_Update(odbc)
-                戻るボタン.OnClientClick = ""
                 Dim ck As New ClsKousin(odbc)
                 ck.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 ck.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
@@ -165,6 +164,7 @@ Partial Public Class J070211画
                 ck.J070211更(0, gskbn1, gskbn1 & "Z")
                 Call Data_Set(odbc)
                 odbc.CommitTransaction()
+                戻るボタン.OnClientClick = ""
                 JMsgBox("データ登録", "入力したデータを登録しました。")
                 戻るボタン.Focus()
             Catch ex As Exception

@@ -273,7 +273,6 @@ Partial Public Class J07022F画
             ''''''''''''''''''''''''''''''''''''''''''''''''''
             Data_Update(db)
 
-            戻るボタン.OnClientClick = ""
             ''''''''''''''''''''''''''''''''''''''''''''''''''
             ' 入力済テーブル更新
             ''''''''''''''''''''''''''''''''''''''''''''''''''
@@ -291,6 +290,7 @@ Partial Public Class J07022F画
             Data_Set(db)
 
             db.CommitTransaction()
+            戻るボタン.OnClientClick = ""
             JMsgBox("データ登録", "入力したデータを登録しました。")
             戻るボタン.Focus()
 
@@ -329,7 +329,7 @@ Partial Public Class J07022F画
                 Response.Redirect(gmenu)
             End If
         End If
-        ' This script is cleared in the register handler once Data_Update returns. While it is
+        ' This script is cleared in the register handler once the save commits. While it is
         ' still set, leaving counts as a cancel and this year's rows are deleted.
         If 戻るボタン.OnClientClick = "" Then
             Dim clsjan As New ClsJan

@@ -166,9 +166,6 @@ Partial Public Class J07024画
 
             Data_Update(odbcDB)
 
-            '戻るボタン　クライアントスクリプト　消去
-            戻るボタン.OnClientClick = ""
-
             'J07024更新処理
             Dim J07024更新 As New ClsKousin(odbcDB)
             J07024更新.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
@@ -181,6 +178,8 @@ Partial Public Class J07024画
             Data_Set(odbcDB)
 
             odbcDB.CommitTransaction()
+            '戻るボタン　クライアントスクリプト　消去
+            戻るボタン.OnClientClick = ""
 
             ''完了メッセージ
             JMsgBox("データ登録", "入力したデータを登録しました。")

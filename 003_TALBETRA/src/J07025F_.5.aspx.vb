@@ -99,7 +99,6 @@ Partial Public Class J07025F画
             ' Clearing the back button's client script right after the update is the marker that
             ' 戻るボタン_Click reads to recalculate instead of deleting.
             Data_Update(dbKOKUHO)
-            戻るボタン.OnClientClick = ""
 
             'DB更新後に行う処理（IBOG更新処理＆自動計算）
             Dim cc1 As New ClsKousin(dbKOKUHO)
@@ -115,6 +114,7 @@ Partial Public Class J07025F画
             ' Commit comes after Data_Set, which reads through the same transaction and so sees
             ' the calculated values before they are committed.
             dbKOKUHO.CommitTransaction()
+            戻るボタン.OnClientClick = ""
             JMsgBox("データ登録", "入力したデータを登録しました。")
             戻るボタン.Focus()
 

@@ -187,7 +187,6 @@ Partial Public Class J07025画
                 dbcls.BeginTransaction()
 
                 Data_Update(dbcls)
-                戻るボタン.OnClientClick = ""
 
                 Dim kousin As New ClsKousin(dbcls) With {
                     .gﾈﾝﾄﾞ = gﾈﾝﾄﾞ,
@@ -201,6 +200,7 @@ Partial Public Class J07025画
                 Data_Set(dbcls)
 
                 dbcls.CommitTransaction()
+                戻るボタン.OnClientClick = ""
                 JMsgBox("データ登録", "入力したデータを登録しました。")
 
                 戻るボタン.Focus()

@@ -95,9 +95,6 @@ Partial Public Class J07026F画
 
             'データの更新処理
             Call Data_Update(Db1)
-            ' An empty OnClientClick tells 戻るボタン_Click that a save happened, so it recalculates
-            ' instead of deleting the entry.
-            Me.戻るボタン.OnClientClick = ""    'キャンセル無効
             ' 更新チェック用処理
             Dim kob As New ClsKousin(Db1)
             kob.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
@@ -111,6 +108,9 @@ Partial Public Class J07026F画
             Call Data_Set(Db1)
             'コミット
             Db1.CommitTransaction()
+            ' An empty OnClientClick tells 戻るボタン_Click that a save happened, so it recalculates
+            ' instead of deleting the entry.
+            Me.戻るボタン.OnClientClick = ""    'キャンセル無効
 
             ' The message is shown only after the commit succeeds.
             Call JMsgBox("データ登録", "入力したデータを登録しました。")

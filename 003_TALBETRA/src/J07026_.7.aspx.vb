@@ -181,7 +181,6 @@ Partial Public Class J07026画
             'データ更新
 
             Call Data_Update(objDb)
-            戻るボタン.OnClientClick = ""
             Dim objKousin As ClsKousin = New ClsKousin(objDb)
 
             objKousin.gﾈﾝﾄﾞ = Me.gﾈﾝﾄﾞ
@@ -198,6 +197,7 @@ Partial Public Class J07026画
             ' The commit comes only after the update, J07026更 and Data_Set have all finished. An
             ' exception in any of them rolls all three back.
             objDb.CommitTransaction()
+            戻るボタン.OnClientClick = ""
 
             ' The message is shown only after the commit has succeeded.
             JMsgBox("データ登録", "入力したデータを登録しました。")

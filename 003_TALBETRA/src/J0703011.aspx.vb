@@ -206,9 +206,6 @@ Partial Public Class J070311画
             ' redisplay runs inside the same transaction before the commit, so it reads the rows
             ' as just written.
             Call Data_Update(jdbc) '登録処理
-            ' An empty OnClientClick marks the entry as saved. 戻るボタン_Click reads this to decide
-            ' between logging and deleting the row.
-            Me.戻るボタン.OnClientClick = ""
             Dim ClsKousin As New ClsKousin(jdbc)
             ClsKousin.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
             ClsKousin.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
@@ -217,6 +214,9 @@ Partial Public Class J070311画
             Call Data_Set(jdbc) '再表示
 
             jdbc.CommitTransaction()
+            ' An empty OnClientClick marks the entry as saved. 戻るボタン_Click reads this to decide
+            ' between logging and deleting the row.
+            Me.戻るボタン.OnClientClick = ""
 
             Call JMsgBox("データ登録", "入力したデータを登録しました。")
             戻るボタン.Focus()

@@ -180,8 +180,6 @@ Partial Public Class J07031画
             'データーベース更新処理
             Data_Update(odbc)
 
-            戻るボタン.OnClientClick = "" '20190725
-
             ' The year, prefecture and insurer keys must be set on kou before the call, and they
             ' match the keys of the row just updated.
             Dim kou As New ClsKousin(odbc)
@@ -194,6 +192,7 @@ Partial Public Class J07031画
             Data_Set(odbc)
 
             odbc.CommitTransaction()
+            戻るボタン.OnClientClick = "" '20190725
 
             JMsgBox("データ登録", "入力したデータを登録しました。")
             戻るボタン.Focus()

@@ -187,8 +187,6 @@ Partial Public Class J07035画
 
             Call Data_Update(Kousin)
 
-            戻るボタン.OnClientClick = ""
-
             '最終更新日更新
             Dim Kousin_obj As ClsKousin
             ' The stamp update gets the open connection Kousin rather than opening its own, and it
@@ -199,6 +197,7 @@ Partial Public Class J07035画
             Call Data_Set(Kousin)
 
             Kousin.CommitTransaction()     'トランザクション終了
+            戻るボタン.OnClientClick = ""
             ' The message is shown only after the commit has succeeded. Any exception above skips
             ' it and goes to the rollback.
             Call JMsgBox("データ登録", "入力したデータを登録しました。")

@@ -139,9 +139,6 @@ Partial Public Class J070311F画
             db.Connect("kokuho", "kokuho", "PASSWORD", -1)   'DBを開く
             db.BeginTransaction()   'トランザクション開始
             Call Data_Update(db)    'データ更新
-            ' An empty OnClientClick is what 戻るボタン_Click reads as "saved": it then logs the visit
-            ' instead of deleting the draft rows.
-            Me.戻るボタン.OnClientClick = ""
             ClsKousin = New ClsKousin(db)
             ClsKousin.gﾈﾝﾄﾞ = Me.gﾈﾝﾄﾞ                           '先に年度をセットしてからSQL文を発行する
             ClsKousin.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = Me.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ           '先にTCDをセットしてからSQL文を発行する
@@ -153,6 +150,9 @@ Partial Public Class J070311F画
             ' the update.
             Call Data_Set(db)       'データ再表示
             db.CommitTransaction() 'トランザクション終了
+            ' An empty OnClientClick is what 戻るボタン_Click reads as "saved": it then logs the visit
+            ' instead of deleting the draft rows.
+            Me.戻るボタン.OnClientClick = ""
             JMsgBox("データ登録", "入力したデータを登録しました。")
             戻るボタン.Focus()
 

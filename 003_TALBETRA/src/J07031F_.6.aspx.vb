@@ -274,8 +274,6 @@ Partial Public Class J07031F画
             ' Data_Update, both ClsKousin recalculations and the reload all share one transaction.
             ' A failure in any of them rolls back the whole save.
             Data_Update(Db)   '更新処理
-            '更新後のリロード対応
-            戻るボタン.OnClientClick = ""
 
             Dim ck As New ClsKousin(Db)
             ck.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
@@ -289,6 +287,8 @@ Partial Public Class J07031F画
             Data_Set(Db) '画面に値を表示
             'コミット
             Db.CommitTransaction()
+            '更新後のリロード対応
+            戻るボタン.OnClientClick = ""
 
             ' Reached only after the commit has succeeded.
             JMsgBox("データ登録", "入力したデータを登録しました。")

@@ -254,8 +254,6 @@ Partial Public Class J07032F画
             ' The row update, the two recalculations and Data_Set run in this order inside one
             ' transaction. Any exception rolls all of them back.
             Call Data_Update(db)
-            '戻るボタン処理切り分けの為
-            Me.戻るボタン.OnClientClick = ""
 
             Dim cls As ClsKousin = New ClsKousin(db)
             cls.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ 'Date型 年度
@@ -266,6 +264,8 @@ Partial Public Class J07032F画
 
             Call Data_Set(db)
             db.CommitTransaction()
+            '戻るボタン処理切り分けの為
+            Me.戻るボタン.OnClientClick = ""
 
             Call JMsgBox("データ登録", "入力したデータを登録しました。")
 

@@ -178,7 +178,6 @@ Partial Public Class J07032画
             ' failure in any of them rolls back all three.
             dbi.BeginTransaction()
             Call Data_Update(dbi)
-            戻るボタン.OnClientClick = ""
 
             ' ClsKousin gets the same dbi, so its writes commit or roll back together with the
             ' update.
@@ -193,6 +192,7 @@ Partial Public Class J07032画
             ' Data_Set runs after J07032更 and before the commit, inside the same transaction.
             Call Data_Set(dbi)
             dbi.CommitTransaction()
+            戻るボタン.OnClientClick = ""
 
             JMsgBox("データ登録", "入力したデータを登録しました。")
             戻るボタン.Focus()

@@ -120,9 +120,6 @@ Partial Public Class J07033F画
             '更新処理
             Call Data_Update(cn)
 
-            '戻るボタン処理
-            戻るボタン.OnClientClick = ""
-
             'データ更新
             Dim uc As New ClsKousin(cn)
             ' ClsKousin works on the same connection, after BeginTransaction. It needs these three
@@ -137,6 +134,8 @@ Partial Public Class J07033F画
 
             '更新処理終了
             cn.CommitTransaction()
+            '戻るボタン処理
+            戻るボタン.OnClientClick = ""
 
             '処理完了メッセージ表示
             Call JMsgBox("データ登録", "入力したデータを登録しました。")

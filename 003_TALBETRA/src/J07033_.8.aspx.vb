@@ -188,8 +188,6 @@ Partial Public Class J07033画
 
                 Call Data_Update(dbAccess)
 
-                戻るボタン.OnClientClick = ""
-
                 ' ClsKousin runs on the same dbAccess, so its changes belong to the open
                 ' transaction and commit or roll back with the figures.
                 Dim k As New ClsKousin(dbAccess)
@@ -205,6 +203,7 @@ Partial Public Class J07033画
                 ' Commit comes after Data_Set, so a failure while reloading also rolls back the
                 ' figures.
                 dbAccess.CommitTransaction()
+                戻るボタン.OnClientClick = ""
 
                 Call JMsgBox("データ登録", "入力したデータを登録しました。")
                 戻るボタン.Focus()

@@ -78,7 +78,6 @@ Partial Public Class J07034F画
                 Odbc.BeginTransaction()
 
                 Data_Update(Odbc)
-                戻るボタン.OnClientClick = ""
 
                 Dim cKousin As New ClsKousin(Odbc)
                 cKousin.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
@@ -89,6 +88,7 @@ Partial Public Class J07034F画
 
                 Data_Set(Odbc)
                 Odbc.CommitTransaction()
+                戻るボタン.OnClientClick = ""
 
                 JMsgBox("データ登録", "入力したデータを登録しました。")
                 戻るボタン.Focus()

@@ -98,9 +98,6 @@ Partial Public Class J07035F画
                 ' anywhere rolls all of them back.
                 Call Data_Update(odbc)
 
-                '閉じる必要なし
-                戻るボタン.OnClientClick = ""
-
                 Dim upd As New ClsKousin(odbc)
 
                 upd.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
@@ -116,6 +113,8 @@ Partial Public Class J07035F画
                 Call Data_Set(odbc)
 
                 odbc.CommitTransaction()
+                '閉じる必要なし
+                戻るボタン.OnClientClick = ""
 
                 JMsgBox("データ登録", "入力したデータを登録しました。")
 

@@ -194,8 +194,6 @@ Partial Public Class J07036画
             Call Data_Update(db_cn)
 
 
-            戻るボタン.OnClientClick = ""
-
             Dim Kousin = New ClsKousin(db_cn) With {.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ, .gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, .gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ}
             ' Runs on the same connection that holds the open transaction.
             Kousin.J07036更(0)
@@ -208,6 +206,7 @@ Partial Public Class J07036画
 
             '   データベースコミット
             db_cn.CommitTransaction()
+            戻るボタン.OnClientClick = ""
 
             ' Shown only once the commit has returned. A failure reports ex.Message from the catch
             ' instead.

@@ -85,12 +85,12 @@ Partial Public Class J07036F画
                 ' failure in any of them undoes all of them.
                 odbcDB.BeginTransaction()
                 Data_Update(odbcDB)
-                戻るボタン.OnClientClick = ""
                 Dim kousin As New ClsKousin(odbcDB) With {.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ, .gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, .gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ}
                 kousin.J07036F更1(0)
                 kousin.J07036F更2(0)
                 Data_Set(odbcDB)
                 odbcDB.CommitTransaction()
+                戻るボタン.OnClientClick = ""
                 JMsgBox("データ登録", "入力したデータを登録しました。")
                 戻るボタン.Focus()
             Catch ex As Exception

@@ -77,8 +77,6 @@ Partial Public Class J070411F画
                 ' 　各テーブル更新
                 Data_Update(db)
 
-                戻るボタン.OnClientClick = ""
-
                 '----------------------------------
                 ' 次年度ファイルの更新を行う
                 '----------------------------------
@@ -95,6 +93,7 @@ Partial Public Class J070411F画
 
                 ' コミット
                 db.CommitTransaction()
+                戻るボタン.OnClientClick = ""
 
                 ' 　処理完了後メッセージ表示
                 Call JMsgBox("データ登録", "入力したデータを登録しました。")

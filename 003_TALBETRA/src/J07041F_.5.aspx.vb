@@ -231,8 +231,6 @@ Partial Public Class J07041F画
             '*****************
             Call Data_Update(MyDB)
 
-            戻るボタン.OnClientClick = ""
-
             ' The recalculations share MyDB and its open transaction. A failure in J07041F更1,
             ' J07041F更2 or Data_Set rolls back the saved amounts as well.
             Dim Kou As New ClsKousin(MyDB)
@@ -246,6 +244,7 @@ Partial Public Class J07041F画
             Call Data_Set(MyDB)
 
             MyDB.CommitTransaction()
+            戻るボタン.OnClientClick = ""
             JMsgBox("データ登録", "入力したデータを登録しました。")
             Me.戻るボタン.Focus()  '2016.08.04
 

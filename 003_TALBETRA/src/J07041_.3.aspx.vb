@@ -856,8 +856,6 @@ Partial Public Class J07041画
 
             Data_Update(CurFrm)
 
-            戻るボタン.OnClientClick = ""
-
             Dim kousin As New ClsKousin(CurFrm)
             kousin.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
             kousin.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
@@ -867,6 +865,7 @@ Partial Public Class J07041画
             Data_Set(CurFrm)
 
             CurFrm.CommitTransaction()
+            戻るボタン.OnClientClick = ""
 
             JMsgBox("データ登録", "入力したデータを登録しました。")
             戻るボタン.Focus()

@@ -126,7 +126,6 @@ Partial Public Class J07043F画
 
             Data_Update(dbsql)
 
-            戻るボタン.OnClientClick = ""
             Dim Kou As New ClsKousin(dbsql)
             Kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
             Kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
@@ -140,6 +139,7 @@ Partial Public Class J07043F画
             Data_Set(dbsql)
 
             dbsql.CommitTransaction()
+            戻るボタン.OnClientClick = ""
 
             JMsgBox("データ登録", "入力したデータを登録しました。")
             ' フォーカスを「戻る」ボタンに設定

@@ -197,7 +197,6 @@ Partial Public Class J07043画
 
             Data_Update(CurFrm)
 
-            戻るボタン.OnClientClick = ""
             'TCD,HCD更新
 
             Dim kousin As New ClsKousin(CurFrm)
@@ -209,6 +208,7 @@ Partial Public Class J07043画
             Data_Set(CurFrm)
 
             CurFrm.CommitTransaction()
+            戻るボタン.OnClientClick = ""
 
             JMsgBox("データ登録", "入力したデータを登録しました。")
             戻るボタン.Focus()
@@ -274,7 +274,7 @@ Partial Public Class J07043画
         End If
 
         ' An empty OnClientClick takes the saved path, which is set in the save handler after
-        ' Data_Update. Any other value takes the cancel path, which may delete the row.
+        ' the commit. Any other value takes the cancel path, which may delete the row.
         If 戻るボタン.OnClientClick = "" Then
 
             '場所ｸﾘｱ

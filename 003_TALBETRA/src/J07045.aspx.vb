@@ -194,9 +194,6 @@ Partial Public Class J07045画
 
             Data_Update(dbDB)
 
-            ' 戻る処理で前処理に戻らないようにする
-            戻るボタン.OnClientClick = ""
-
             Dim cminst1 As ClsKousin
             ' ClsKousin is handed the same connection, so its work can join the open transaction.
             cminst1 = New ClsKousin(dbDB)
@@ -209,6 +206,8 @@ Partial Public Class J07045画
             Data_Set(dbDB)
 
             dbDB.CommitTransaction()
+            ' 戻る処理で前処理に戻らないようにする
+            戻るボタン.OnClientClick = ""
             ' Reached only when every step before the commit has succeeded.
             Call JMsgBox("データ登録", "入力したデータを登録しました。")
 

@@ -93,7 +93,6 @@ Partial Public Class J07045F画
                 odb.BeginTransaction()
                 ' The update runs first so the recalculation below reads the figures just entered.
                 Data_Update(odb)
-                戻るボタン.OnClientClick = ""
 
                 ' The recalculation shares this connection and transaction, so its totals commit
                 ' or roll back together with the input.
@@ -105,6 +104,7 @@ Partial Public Class J07045F画
                 ' The commit comes only after the update, both recalculations and Data_Set have
                 ' succeeded.
                 odb.CommitTransaction()
+                戻るボタン.OnClientClick = ""
                 JMsgBox("データ登録", "入力したデータを登録しました。")
                 戻るボタン.Focus()
 

@@ -202,7 +202,6 @@ Partial Public Class J07046画
                 ' commit comes last. A failure in any of them rolls back the whole save.
                 cnn.BeginTransaction()                                       's 開始
                 Data_Update(cnn)                                            '更新
-                戻るボタン.OnClientClick = ""
                 Dim kousin As New ClsKousin(cnn)
 
                 kousin.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
@@ -215,6 +214,7 @@ Partial Public Class J07046画
                 ' before it is committed.
                 Data_Set(cnn)
                 cnn.CommitTransaction()                                      'コミット
+                戻るボタン.OnClientClick = ""
                 JMsgBox("データ登録", "入力したデータを登録しました。")
                 戻るボタン.Focus()
 

@@ -157,7 +157,6 @@ Partial Public Class J07046F画
             cn.BeginTransaction()   'トランザクション開始
 
             Data_Update(cn)
-            戻るボタン.OnClientClick = ""
 
             Dim clsKousin As New ClsKousin(cn)
             clsKousin.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
@@ -172,6 +171,7 @@ Partial Public Class J07046F画
             Data_Set(cn)
 
             cn.CommitTransaction()      'トランザクション終了
+            戻るボタン.OnClientClick = ""
 
             JMsgBox("データ登録", "入力したデータを登録しました。")
             戻るボタン.Focus()

@@ -102,8 +102,6 @@ Partial Public Class J0801F画
             ' failure in any of them rolls back the entered figures too.
             Call Data_Update(dbDef)
 
-            戻るボタン.OnClientClick = ""
-
             Dim rc As New ClsKousin(dbDef)
             rc.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
             rc.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
@@ -115,6 +113,7 @@ Partial Public Class J0801F画
 
             'トランザクション終了
             dbDef.CommitTransaction()
+            戻るボタン.OnClientClick = ""
 
             JMsgBox("データ登録", "入力したデータを登録しました。")
 

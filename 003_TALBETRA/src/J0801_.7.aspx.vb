@@ -188,9 +188,7 @@ Partial Public Class J0801画
             ' reloads the page, and all of it happens before the commit.
             Call Data_Update(odbc)
 
-            戻るボタン.OnClientClick = ""
-
-            ' Clearing 戻るボタン.OnClientClick just above marks the record as saved. Leaving through
+            ' Clearing 戻るボタン.OnClientClick after the commit marks the record as saved. Leaving through
             ' 戻るボタン then takes the kept path instead of the cancel delete.
             Dim cls As New ClsKousin(odbc) With {.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ, .gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, .gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ}
             cls.J0801更(0)
@@ -198,6 +196,7 @@ Partial Public Class J0801画
             Call Data_Set(odbc)
 
             odbc.CommitTransaction()
+            戻るボタン.OnClientClick = ""
 
             JMsgBox("データ登録", "入力したデータを登録しました。")
             戻るボタン.Focus()

@@ -98,8 +98,6 @@ Partial Public Class J08021FZ画
             'データ更新
             Data_Update(dbcm)
 
-            戻るボタン.OnClientClick = ""
-
             Dim cbknyuryoku As New ClsKousin(dbcm)
             cbknyuryoku.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
             cbknyuryoku.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
@@ -114,6 +112,7 @@ Partial Public Class J08021FZ画
 
             'コミット
             dbcm.CommitTransaction()
+            戻るボタン.OnClientClick = ""
 
             JMsgBox("データ登録", "入力したデータを登録しました。")
             戻るボタン.Focus()

@@ -93,8 +93,6 @@ Partial Public Class J08021F画
             odbc.BeginTransaction()
 
             Call Data_Update(odbc)
-            '*　戻るボタンの時の処理
-            Me.戻るボタン.OnClientClick = ""
             Dim clk As ClsKousin
             ' Built on the open connection, so its updates commit or roll back together with
             ' Data_Update and Data_Set.
@@ -111,6 +109,8 @@ Partial Public Class J08021F画
             ' Only reached when every step succeeded. Any exception before this rolls back all of
             ' them.
             odbc.CommitTransaction()
+            '*　戻るボタンの時の処理
+            Me.戻るボタン.OnClientClick = ""
             JMsgBox("データ登録", "入力したデータを登録しました。")
             戻るボタン.Focus()
         Catch ex As Exception

@@ -188,11 +188,6 @@ Partial Public Class J08021画
             ' until CommitTransaction.
             Data_Update(odbc)
 
-            ' 戻るボタン_Click treats an empty OnClientClick as "the data was saved" and then skips the
-            ' draft delete. Button.OnClientClick is kept in view state, so this choice carries
-            ' over to the next postback.
-            Me.戻るボタン.OnClientClick = ""
-
             Dim kousin As New ClsKousin(odbc) With {
                     .gﾈﾝﾄﾞ = gﾈﾝﾄﾞ,
                     .gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ,
@@ -210,6 +205,10 @@ Partial Public Class J08021画
             ' Commit comes only after Data_Set. A failure while reading the current data back
             ' still rolls back the update and the ClsKousin step.
             odbc.CommitTransaction()
+            ' 戻るボタン_Click treats an empty OnClientClick as "the data was saved" and then skips the
+            ' draft delete. Button.OnClientClick is kept in view state, so this choice carries
+            ' over to the next postback.
+            Me.戻るボタン.OnClientClick = ""
 
             ' Only reached after the commit, so this message means the data is stored.
             JMsgBox("データ登録", "入力したデータを登録しました。")

@@ -197,7 +197,6 @@ Partial Public Class J08022画
             db.BeginTransaction()
             'トランザクション開始
             Call Data_Update(db)
-            戻るボタン.OnClientClick = ""
 
             ' ClsKousin is given the same connection, so its changes fall inside the transaction
             ' opened above and commit or roll back together with Data_Update and Data_Set.
@@ -212,6 +211,7 @@ Partial Public Class J08022画
             ' The commit runs only after the update, ClsKousin and Data_Set have all succeeded. An
             ' exception from any of them reaches the rollback below instead.
             db.CommitTransaction()
+            戻るボタン.OnClientClick = ""
 
             ' This message is shown only after the commit has succeeded.
             Call JMsgBox("データ登録", "入力したデータを登録しました。")

@@ -77,9 +77,6 @@ Partial Public Class J08022F画
                 Data_Update(db)
 
 
-                '戻るボタンのクライアント側クリック処理を解除
-                戻るボタン.OnClientClick = ""
-
 
                 Dim cls As New ClsKousin(db)
 
@@ -96,6 +93,8 @@ Partial Public Class J08022F画
 
 
                 db.CommitTransaction()
+                '戻るボタンのクライアント側クリック処理を解除
+                戻るボタン.OnClientClick = ""
 
                 JMsgBox("データ登録", "入力したデータを登録しました。")
                 '戻るボタンにフォーカスをセット

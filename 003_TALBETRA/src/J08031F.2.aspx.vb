@@ -92,8 +92,6 @@ Partial Public Class J08031F画
 
             Call Data_Update(Odbc)
 
-            戻るボタン.OnClientClick = ""
-
             ' The totals are recalculated after the figures are written and before the commit, so
             ' a failure in either leaves nothing saved.
             Dim sc As New ClsKousin(Odbc)
@@ -106,6 +104,7 @@ Partial Public Class J08031F画
             Call Data_Set(Odbc)
 
             Odbc.CommitTransaction()
+            戻るボタン.OnClientClick = ""
 
             JMsgBox("データ登録", "入力したデータを登録しました。")
 

@@ -184,7 +184,6 @@ Partial Public Class J08031画
                 cn.BeginTransaction()
                 '実績報告入力データ更新
                 Data_Update(cn)
-                戻るボタン.OnClientClick = ""
                 '合計金額更新　修繕費の実績額合計
                 Dim objKousin As New ClsKousin(cn)
                 ' ClsKousin is built on the same open connection and given the same keys as the
@@ -199,6 +198,7 @@ Partial Public Class J08031画
                 ' Commit comes only after Data_Set, so the success message is shown only when
                 ' every step succeeded.
                 cn.CommitTransaction()
+                戻るボタン.OnClientClick = ""
                 'メッセージ
                 JMsgBox("データ登録", "入力したデータを登録しました。")
                 'Focus設定
@@ -261,7 +261,7 @@ Partial Public Class J08031画
             End If
         End If
 
-        ' OnClientClick is cleared only in 登録ボタン_Click after Data_Update has run. An empty value
+        ' OnClientClick is cleared only in 登録ボタン_Click after the commit. An empty value
         ' means the data was saved and is finalized here; anything else is treated as a cancel and
         ' goes to the delete branch.
         If 戻るボタン.OnClientClick = "" Then

@@ -105,8 +105,6 @@ Partial Public Class J08032F画
                 'UPDCHKの値をもとに排他制御後に登録処理を行う
                 Data_Update(objDB)
 
-                戻るボタン.OnClientClick = "" 'コンファーム解除
-
                 '更新処理（数値項目再設定）
                 Dim UpData As New ClsKousin(objDB)
                 UpData.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
@@ -124,6 +122,7 @@ Partial Public Class J08032F画
                 ' Commit only after the update, the recalculation and the redisplay all succeed.
                 ' Any exception before this point rolls everything back.
                 objDB.CommitTransaction()                      'トランザクション終了
+                戻るボタン.OnClientClick = "" 'コンファーム解除
                 JMsgBox("データ登録", "入力したデータを登録しました。")
                 戻るボタン.Focus()
             Catch ex As Exception

@@ -177,7 +177,6 @@ Partial Public Class J08032画
                 ' Update, recalculation and reload share one transaction and commit only after
                 ' Data_Set, so a failure in any of them also rolls back the saved figures.
                 Call Data_Update(objDb) '更新処理 追加 
-                戻るボタン.OnClientClick = ""
 
                 clsKS = New ClsKousin(objDb) '追加
                 clsKS.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ '追加
@@ -189,6 +188,7 @@ Partial Public Class J08032画
                 ' Reloads the screen before commit so the page shows the values as recalculated.
                 Call Data_Set(objDb) '再読込
                 objDb.CommitTransaction() '追加
+                戻るボタン.OnClientClick = ""
                 Call JMsgBox("データ登録", "入力したデータを登録しました。")
                 戻るボタン.Focus()
             Catch ex As Exception
@@ -235,7 +235,7 @@ Partial Public Class J08032画
             End If
         End If
         ' An empty OnClientClick means a save ran on this page, because 登録ボタン_Click clears it
-        ' after Data_Update. The Button keeps that value in ViewState across postbacks. Saved
+        ' after the commit. The Button keeps that value in ViewState across postbacks. Saved
         ' pages are finalised through JS画; otherwise the draft row may be discarded.
         If 戻るボタン.OnClientClick = "" Then
             clsJan = New ClsJan '追加

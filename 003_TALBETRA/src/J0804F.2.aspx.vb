@@ -105,8 +105,6 @@ Partial Public Class J0804F画
                 ' the rows written here.
                 Call Data_Update(cn)
 
-                戻るボタン.OnClientClick = ""
-
 
                 '集計処理
                 Dim dd As New ClsKousin(cn)
@@ -120,6 +118,7 @@ Partial Public Class J0804F画
                 Call Data_Set(cn)
 
                 cn.CommitTransaction()
+                戻るボタン.OnClientClick = ""
 
                 JMsgBox("データ登録", "入力したデータを登録しました。")
                 戻るボタン.Focus()

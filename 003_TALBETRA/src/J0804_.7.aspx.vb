@@ -185,7 +185,6 @@ Partial Public Class J0804画
             ' the empty value across postbacks. The back button reads it to choose between the
             ' completed path and the cancel path that deletes the draft.
             Data_Update(con)
-            戻るボタン.OnClientClick = ""
 
             '---更新----------------------------------------------------------------
 
@@ -204,6 +203,7 @@ Partial Public Class J0804画
             ' Commit comes only after Data_Set has re-read the data on the same transaction, so
             ' the screen shows what is about to be committed.
             con.CommitTransaction()
+            戻るボタン.OnClientClick = ""
             JMsgBox("データ登録", "入力したデータを登録しました。")
             戻るボタン.Focus()
 

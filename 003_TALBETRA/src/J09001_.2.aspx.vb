@@ -845,8 +845,6 @@ Partial Public Class J09001画
             ' which lands in the catch below.
             Data_Update(db)
 
-            戻るボタン.OnClientClick = ""
-
             Dim k As New ClsKousin(db)
             k.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
             k.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
@@ -862,6 +860,7 @@ Partial Public Class J09001画
 
             'Commit
             db.CommitTransaction()
+            戻るボタン.OnClientClick = ""
 
             Call JMsgBox("データ登録", "入力したデータを登録しました。")
             戻るボタン.Focus()
@@ -917,7 +916,7 @@ Partial Public Class J09001画
             End If
         End If
 
-        ' The register handler clears OnClientClick once Data_Update returns, and the cleared
+        ' The register handler clears OnClientClick once the save commits, and the cleared
         ' value is kept in view state. Otherwise, leaving is treated as a cancel.
         If 戻るボタン.OnClientClick = "" Then
 

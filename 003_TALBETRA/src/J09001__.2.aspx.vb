@@ -557,8 +557,6 @@ Public Class J09001公画
             ' checked.
             Data_Update(db)
 
-            戻るボタン.OnClientClick = ""
-
             '各テーブル項目再セット
             Dim ClsKousin As New ClsKousin(db) With {.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ, .gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, .gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ}
 
@@ -576,6 +574,7 @@ Public Class J09001公画
             ' Commit comes after Data_Set(db), so the screen shows the recalculated totals read
             ' through the same transaction.
             db.CommitTransaction()
+            戻るボタン.OnClientClick = ""
 
             JMsgBox("データ登録", "入力したデータを登録しました。")
 
@@ -631,7 +630,7 @@ Public Class J09001公画
             strKIKI = "組合計"
         End If
 
-        ' OnClientClick is kept in ViewState and cleared in 登録ボタン_Click after Data_Update. Empty
+        ' OnClientClick is kept in ViewState and cleared in 登録ボタン_Click after the commit. Empty
         ' here means a save ran during this page's life: then ClsJan.JSK画 runs and the visit is
         ' logged as done. Otherwise it is logged as cancelled.
         If 戻るボタン.OnClientClick = "" Then           '戻るボタンクリックON=データ登録漏れ無し

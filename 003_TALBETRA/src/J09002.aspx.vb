@@ -635,8 +635,6 @@ Public Class J09002画
                 ' another user's save.
                 Call Data_Update(db1)
 
-                '戻る強制表示
-                戻るボタン.OnClientClick = ""
                 ' ClsKousin works on db1, inside the same transaction as the update.
                 Dim o As New ClsKousin(db1)
 
@@ -650,6 +648,8 @@ Public Class J09002画
                 ' J09002更. gupdchk(1) then takes the UPDCHK that is about to be committed.
                 Data_Set(db1)
                 db1.CommitTransaction()
+                '戻る強制表示
+                戻るボタン.OnClientClick = ""
 
                 JMsgBox("データ登録", "入力したデータを登録しました。")
                 戻るボタン.Focus()

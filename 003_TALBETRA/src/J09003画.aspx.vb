@@ -197,10 +197,10 @@ Public Class J09003画
             cn.Connect("kokuho", "kokuho", "kokuho", -1)
             cn.BeginTransaction()
             Data_Update(cn)
-            戻るボタン.OnClientClick = ""
             更新(New ClsKousin(cn) With {.gﾈﾝﾄﾞ = pm.gﾈﾝﾄﾞ, .gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = pm.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, .gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = pm.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ})
             Data_Set(cn)
             cn.CommitTransaction()
+            戻るボタン.OnClientClick = ""
             JMsgBox("データ登録", "入力したデータを登録しました。")
             戻るボタン.Focus()
         Catch ex As Exception

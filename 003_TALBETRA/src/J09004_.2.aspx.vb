@@ -509,10 +509,9 @@ Public Class J09004画
             db.Connect("kokuho", "kokuho", "kokuho", -1)
             db.BeginTransaction()
             ' Data_Update throws when UPDCHK no longer matches, so the back button's confirm is
-            ' cleared only after the update succeeded. An empty OnClientClick is what 戻るボタン_Click
+            ' cleared only after the commit. An empty OnClientClick is what 戻るボタン_Click
             ' takes as "registered".
             Data_Update(db)
-            戻るボタン.OnClientClick = ""
             Dim ku As New ClsKousin(db)
             ku.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
             ku.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
@@ -525,6 +524,7 @@ Public Class J09004画
             ' next register.
             Data_Set(db)
             db.CommitTransaction()
+            戻るボタン.OnClientClick = ""
             JMsgBox("データ登録", "入力したデータを登録しました。")
             戻るボタン.Focus()
 

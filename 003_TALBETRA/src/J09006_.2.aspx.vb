@@ -516,7 +516,6 @@ Public Class J09006画
             ' reaches the catch below and rolls back ku.J09006更's work as well.
             Call Data_Update(DbAccess)
 
-            戻るボタン.OnClientClick = ""
             Dim ku As New ClsKousin(DbAccess)
             ku.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
             ku.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
@@ -528,6 +527,7 @@ Public Class J09006画
             Call Data_Set(DbAccess)
 
             DbAccess.CommitTransaction()
+            戻るボタン.OnClientClick = ""
 
             JMsgBox("データ登録", "入力したデータを登録しました。")
             戻るボタン.Focus()

@@ -235,10 +235,6 @@ Partial Public Class J090111画
             cn.BeginTransaction()
             Data_Update(cn)
 
-            ' The return handler treats an empty OnClientClick as "already saved" and then skips
-            ' the draft delete. This is set inside the transaction, before the commit.
-            Me.戻るボタン.OnClientClick = ""
-
             ' The row update, ClsKousin.J090111更(0) and Data_Set all share one open transaction.
             ' The commit covers all three, and an exception in any of them rolls back all three.
             Dim kousin As New ClsKousin(cn) With {.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ, .gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, .gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ}
@@ -246,6 +242,9 @@ Partial Public Class J090111画
             Data_Set(cn)
 
             cn.CommitTransaction()
+            ' The return handler treats an empty OnClientClick as "already saved" and then skips
+            ' the draft delete. This is set only after the commit.
+            Me.戻るボタン.OnClientClick = ""
             ' The success alert is registered only after the commit, so the user never sees it for
             ' data that was rolled back.
             JMsgBox("データ登録", "入力したデータを登録しました。")

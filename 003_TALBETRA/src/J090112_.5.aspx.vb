@@ -176,9 +176,6 @@ Partial Public Class J090112画
             ' are committed or rolled back together.
             Data_Update(odbc)
 
-            戻るボタン.OnClientClick = ""
-            ' An empty OnClientClick is the sign the back button handler checks to take the finish
-            ' path instead of the cancel path.
             Dim jk As New ClsKousin(odbc)
 
             jk.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
@@ -190,6 +187,9 @@ Partial Public Class J090112画
             Data_Set(odbc)
 
             odbc.CommitTransaction()
+            ' An empty OnClientClick is the sign the back button handler checks to take the finish
+            ' path instead of the cancel path.
+            戻るボタン.OnClientClick = ""
 
             JMsgBox("データ登録", "入力したデータを登録しました。")
             戻るボタン.Focus()

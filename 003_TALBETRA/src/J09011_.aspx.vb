@@ -668,8 +668,6 @@ Public Class J09011画
             'update
             Call Data_Update(db)
 
-            戻るボタン.OnClientClick = ""
-
 
             '自動補正処理（数値補正更新と再表示）
             Dim cls As New ClsKousin(db)
@@ -685,6 +683,7 @@ Public Class J09011画
             Data_Set(db)
 
             db.CommitTransaction()
+            戻るボタン.OnClientClick = ""
 
             Call JMsgBox("データ登録", "入力したデータを登録しました。")
             戻るボタン.Focus()

@@ -155,7 +155,6 @@ Partial Public Class J090121画
             Call Data_Update(odb)
 
             '施策表０１（諸率）を更新します
-            Me.戻るボタン.OnClientClick = ""
             Dim J090121Dao As New ClsKousin(odb)
             J090121Dao.gﾈﾝﾄﾞ = Me.gﾈﾝﾄﾞ
             J090121Dao.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = Me.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
@@ -166,6 +165,7 @@ Partial Public Class J090121画
             Call Data_Set(odb)
 
             odb.CommitTransaction()         'トランザクションをコミットします
+            Me.戻るボタン.OnClientClick = ""
 
             JMsgBox("データ登録", "入力したデータを登録しました。")
             戻るボタン.Focus()          ' 20200406 add

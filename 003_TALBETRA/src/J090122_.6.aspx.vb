@@ -138,9 +138,6 @@ Partial Public Class J090122画
             ' the Rollback undoes all of them together.
             Data_Update(Db)
 
-            '戻るボタンを有効に
-            戻るボタン.OnClientClick = ""
-
             'ログ出力
             Dim ws As New ClsKousin(Db)
             ws.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
@@ -151,6 +148,8 @@ Partial Public Class J090122画
 
             'トランザクション終了
             Db.CommitTransaction()
+            '戻るボタンを有効に
+            戻るボタン.OnClientClick = ""
             JMsgBox("データ登録", "入力したデータを登録しました。")
             戻るボタン.Focus()
         Catch ex As Exception
@@ -208,7 +207,7 @@ Partial Public Class J090122画
             End If
         End If
 
-        ' 登録ボタン_Click empties OnClientClick once Data_Update has run. An empty value therefore
+        ' 登録ボタン_Click empties OnClientClick once the save has committed. An empty value therefore
         ' means this visit saved data. Otherwise the visit counts as a cancel, and its rows are
         ' deleted.
         If 戻るボタン.OnClientClick = "" Then

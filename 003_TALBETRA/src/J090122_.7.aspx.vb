@@ -513,8 +513,6 @@ Public Class J09012画
             ' transaction, so the screen and the stamp show the committed row.
             Call Data_Update(myDBA)
 
-            戻るボタン.OnClientClick = ""
-
             Dim ck As New ClsKousin(myDBA)
             ck.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
             ck.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
@@ -524,6 +522,7 @@ Public Class J09012画
             ' The re-read also replaces gupdchk(1) with the row's current UPDCHK.
             Call Data_Set(myDBA)
             myDBA.CommitTransaction()
+            戻るボタン.OnClientClick = ""
             JMsgBox("データ登録", "入力したデータを登録しました。")
 
             戻るボタン.Focus()

@@ -566,7 +566,6 @@ Public Class J10画
                 db.Connect("kokuho", "kokuho", "kokuho", -1)    ' ＤＢの接続
                 db.BeginTransaction()
                 Data_Update(db)
-                戻るボタン.OnClientClick = ""
                 Dim kousin As New ClsKousin(db)      ' 更新共通
                 kousin.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kousin.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
@@ -578,6 +577,7 @@ Public Class J10画
                 ' new UPDCHK into slot 1 before commit.
                 Data_Set(db)                        ' データの再取得
                 db.CommitTransaction()
+                戻るボタン.OnClientClick = ""
                 JMsgBox("データ登録", "入力したデータを登録しました。")
                 戻るボタン.Focus()
 

@@ -617,9 +617,6 @@ Public Class J112画
             'データ更新
             Data_Update(db_appl)
 
-            '操作性変更
-            戻るボタン.OnClientClick = ""
-
             ' ClsKousin gets the same connection, so J112更 runs inside this transaction and is
             ' undone with the update if any later step fails.
             With New ClsKousin(db_appl)
@@ -634,6 +631,8 @@ Public Class J112画
 
             'トランザクション終了
             db_appl.CommitTransaction()
+            '操作性変更
+            戻るボタン.OnClientClick = ""
 
             JMsgBox("データ登録", "入力したデータを登録しました。")
 

@@ -389,7 +389,6 @@ Partial Public Class J11画
             ' dependent totals are never saved apart.
             Data_Update(dbcon)
 
-            戻るボタン.OnClientClick = ""
             Dim obj As New ClsKousin(dbcon)
             obj.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
             obj.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
@@ -401,6 +400,7 @@ Partial Public Class J11画
             Data_Set(dbcon)
 
             dbcon.CommitTransaction()
+            戻るボタン.OnClientClick = ""
 
             JMsgBox("データ登録", "入力したデータを登録しました。")
             戻るボタン.Focus()

@@ -148,11 +148,11 @@ Public Class J21画
             db.Connect("kokuho", "kokuho", "kokuho", -1)
             db.BeginTransaction()
             Data_Update(db)
-            戻るボタン.OnClientClick = ""
             Dim kou As New ClsKousin(db) With {.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ, .gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, .gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ}
             kou.J21更(0)
             Data_Set(db)
             db.CommitTransaction()
+            戻るボタン.OnClientClick = ""
             JMsgBox("データ登録", "入力したデータを登録しました。")
             戻るボタン.Focus()
         Catch ex As Exception

@@ -1046,7 +1046,6 @@ Public Class JBG公画
             db.BeginTransaction()
             'JBNGテーブルメンテ
             Data_Update(db)
-            戻るボタン.OnClientClick = ""   '確認メッセージなし
             'J0G[2]
             Dim clskous As New ClsKousin(db)
             clskous.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
@@ -1061,6 +1060,7 @@ Public Class JBG公画
             ' Commit happens only after the reread, so the confirmation message appears only for a
             ' committed save.
             db.CommitTransaction()
+            戻るボタン.OnClientClick = ""   '確認メッセージなし
             Call JMsgBox("データ登録", "入力したデータを登録しました。")
 
             戻るボタン.Focus()

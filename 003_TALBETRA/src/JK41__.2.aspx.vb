@@ -442,9 +442,6 @@ Public Class JK41公画
             'データ更新
             Data_Update(db)
 
-            '可変メッセージをクリア
-            戻るボタン.OnClientClick = ""
-
             'JM調用
             Dim knh1 As New ClsKousin(db)
             knh1.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
@@ -457,6 +454,8 @@ Public Class JK41公画
             'データセット
             Call Data_Set(db)
             db.CommitTransaction()
+            '可変メッセージをクリア
+            戻るボタン.OnClientClick = ""
 
             ' Shown only after the commit, so the message never reports a save that was rolled
             ' back.

@@ -550,10 +550,6 @@ Public Class JK44画
             ' The return value is not needed: Data_Update either returns True or throws.
             Call Data_Update(db)              'データの更新(一時)
 
-            ' An empty OnClientClick marks the data as registered. 戻るボタン_Click tests this to
-            ' choose between the registered path and the delete path. The value survives postbacks
-            ' through view state.
-            Me.戻るボタン.OnClientClick = ""
             'ロック制御
             Dim lc As New ClsKousin(db)
             lc.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
@@ -567,6 +563,10 @@ Public Class JK44画
             Call Data_Set(db)                               'データの設定
             '処理終了
             db.CommitTransaction()
+            ' An empty OnClientClick marks the data as registered. 戻るボタン_Click tests this to
+            ' choose between the registered path and the delete path. The value survives postbacks
+            ' through view state.
+            Me.戻るボタン.OnClientClick = ""
 
             Call JMsgBox("データ登録", _
                          "入力したデータを登録しました。")

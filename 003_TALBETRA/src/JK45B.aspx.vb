@@ -437,8 +437,6 @@ Public Class JK45B画
                 dbKokuho.BeginTransaction()
                 Call Data_Update(dbKokuho)
 
-                戻るボタン.OnClientClick = ""
-
                 backupservice = New ClsKousin(dbKokuho) With {.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ,
                                                              .gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ,
                                                              .gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ}
@@ -450,6 +448,7 @@ Public Class JK45B画
                 Call Data_Set(dbKokuho)
 
                 dbKokuho.CommitTransaction()
+                戻るボタン.OnClientClick = ""
 
                 JMsgBox("データ登録", "入力したデータを登録しました。")
                 戻るボタン.Focus()

@@ -903,8 +903,6 @@ Public Class JNB0画1
                 ' failure in any of them rolls back all three.
                 Data_Update(db)                                     ''//更新処理
 
-                戻るボタン.OnClientClick = ""
-
                 Dim ksData As ClsKousin = New ClsKousin(db)
                 ksData.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 ksData.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
@@ -914,6 +912,7 @@ Public Class JNB0画1
                 ''//基に表示データを取得
                 Data_Set(db)
                 db.CommitTransaction()                          ''//コミットトランザクション
+                戻るボタン.OnClientClick = ""
                 Call JMsgBox("データ登録", "入力したデータを登録しました。")
                 戻るボタン.Focus()                              ''//ボタンフォーカス取得
             Catch ex As Exception

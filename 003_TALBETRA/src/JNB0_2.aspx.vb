@@ -1258,7 +1258,6 @@ Public Class JNB0画2
                 ' connection and transaction, then Data_Set(db) rereads the row. Only after all
                 ' three succeed is the transaction committed; any exception rolls all of it back.
                 Data_Update(db)
-                戻るボタン.OnClientClick = ""
                 Dim cKOUSIN As New ClsKousin(db)
                 cKOUSIN.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 cKOUSIN.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
@@ -1269,6 +1268,7 @@ Public Class JNB0画2
                 ' the next save.
                 Data_Set(db)
                 db.CommitTransaction()
+                戻るボタン.OnClientClick = ""
                 JMsgBox("データ登録", "入力したデータを登録しました。")
                 戻るボタン.Focus()
 

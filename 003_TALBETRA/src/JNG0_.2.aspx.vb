@@ -1198,8 +1198,6 @@ Public Class JNG0画
             ' boxes and the stamp pair show what is about to be committed.
             Data_Update(db)
 
-            戻るボタン.OnClientClick = ""
-
             '更新
             kousin = New ClsKousin(db)
             kousin.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
@@ -1212,6 +1210,7 @@ Public Class JNG0画
             Data_Set(db)
 
             db.CommitTransaction()
+            戻るボタン.OnClientClick = ""
             'JAN.aspx 2-13
             JMsgBox("データ登録", "入力したデータを登録しました。")
             戻るボタン.Focus()

@@ -205,13 +205,13 @@ Partial Public Class J070321画
             odbc.BeginTransaction()
             'データ登録
             Call Data_Update(odbc)
-            戻るボタン.OnClientClick = ""
             ' Runs on the same connection inside the open transaction, so its changes commit or
             ' roll back together with Data_Update.
             Call (New ClsKousin(odbc) With {.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ, .gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, .gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ}).J070321更(0, gskbn1)
             'データセットを呼出す
             Call Data_Set(odbc)
             odbc.CommitTransaction()
+            戻るボタン.OnClientClick = ""
             JMsgBox("データ登録", "入力したデータを登録しました。")
             戻るボタン.Focus()
 

@@ -268,7 +268,6 @@ Partial Public Class TALRORA11画
             Call bCls.BeginTransaction()
 
             Call Data_Update(bCls)
-            戻るボタン.OnClientClick = ""
             Dim bClsKousin As New ClsKousin(bCls)
 
             bClsKousin.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
@@ -281,6 +280,7 @@ Partial Public Class TALRORA11画
             Call Data_Set(bCls)
 
             Call bCls.CommitTransaction()
+            戻るボタン.OnClientClick = ""
             Call JMsgBox("データ登録", "入力したデータを登録しました。")
 
             戻るボタン.Focus()

@@ -966,8 +966,6 @@ Public Class TALRORA12画
             'データ更新
             Call Data_Update(db)
 
-            戻るボタン.OnClientClick = ""
-
             Dim Kousin As New ClsKousin(db)
             Kousin.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
             Kousin.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
@@ -980,6 +978,7 @@ Public Class TALRORA12画
             Call Data_Set(db)
 
             db.CommitTransaction()
+            戻るボタン.OnClientClick = ""
 
             JMsgBox("データ登録", "入力したデータを登録しました。")
 

@@ -244,8 +244,6 @@ Partial Public Class TALRORA13画
 
             Call Data_Update(ODBC)
 
-            戻るボタン.OnClientClick = ""
-
             '更新テーブルの更新
             Dim ClsKK As New ClsKousin(ODBC)
             ' The key of this record is copied to ClsKousin before TALRORA13更 is called; it receives
@@ -259,6 +257,7 @@ Partial Public Class TALRORA13画
             ' back the update.
             Call Data_Set(ODBC)
             ODBC.CommitTransaction()
+            戻るボタン.OnClientClick = ""
 
             JMsgBox("データ登録", "入力したデータを登録しました。")
             戻るボタン.Focus() 'ENTERで処理が進まない様にする為

@@ -755,8 +755,6 @@ Public Class TALRORA2画
                 'TALRORA2更新処理
                 Data_Update(cn)
 
-                戻るボタン.OnClientClick = ""
-
                 'TALRORA1合算後、TALRORA2の更新呼出し
                 Dim cs As New ClsKousin(cn)
                 cs.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
@@ -768,6 +766,7 @@ Public Class TALRORA2画
                 Data_Set(cn)
 
                 cn.CommitTransaction()
+                戻るボタン.OnClientClick = ""
                 JMsgBox("データ登録", "入力したデータを登録しました。")
 
                 Me.戻るボタン.Focus()

@@ -101,7 +101,6 @@ Partial Public Class J070321F画
                 '   データの更新
                 '================================================================================
                 Data_Update(odb)
-                戻るボタン.OnClientClick = ""
 
                 Dim KS As New ClsKousin(odb)
                 KS.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
@@ -115,6 +114,7 @@ Partial Public Class J070321F画
                 'データセット
                 Data_Set(odb)
                 odb.CommitTransaction()
+                戻るボタン.OnClientClick = ""
                 JMsgBox("データ登録", "入力したデータを登録しました。")
                 戻るボタン.Focus()
             Catch ex As Exception

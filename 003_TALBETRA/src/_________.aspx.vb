@@ -233,7 +233,6 @@ Partial Public Class J06001画
                 ' transaction, so a throw at any of them rolls back every earlier write of this
                 ' save.
                 Data_Update(dbs)                                ' データベースの更新
-                戻るボタン.OnClientClick = ""               ' Close時、更新後のデータを読み込ませる
                 ' 様式6（2）へ連動する項目が喪失する項目（J5212埋め）
                 Dim klase As New ClsKousin(dbs)
                 ' ClsKousin works on the same year, prefecture and insurer as this screen, so all
@@ -248,6 +247,7 @@ Partial Public Class J06001画
                 Data_Set(dbs)
 
                 dbs.CommitTransaction()						    ' トランザクション処理の終了宣言
+                戻るボタン.OnClientClick = ""               ' Close時、更新後のデータを読み込ませる
                 JMsgBox("データ登録", "入力したデータを登録しました。")
                 戻るボタン.Focus()
 

@@ -291,8 +291,6 @@ Partial Public Class J060114画
             Jdb.Connect("kokuho", "kokuho", "kokuho", -1) : Jdb.BeginTransaction()
             'データ更新処理
             Data_Update(Jdb)
-            ' 仕様ボタンクリック時排他制御
-            戻るボタン.OnClientClick = ""
             ' The object gets Jdb, which holds the open transaction, together with the same year,
             ' prefecture and insurer keys.
             Dim objClsKousin As New ClsKousin(Jdb) With {.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ, .gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, .gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ}
@@ -303,6 +301,8 @@ Partial Public Class J060114画
             ' Commit comes only after both updates, the two ClsKousin calls and the reload. An
             ' exception in any of them rolls all of it back in the Catch.
             Jdb.CommitTransaction()   ' コミット
+            ' 仕様ボタンクリック時排他制御
+            戻るボタン.OnClientClick = ""
             JMsgBox("データ登録", "入力したデータを登録しました。") : 戻るボタン.Focus()
         Catch ex As Exception
             ' Restores the tokens as they were before the attempt. Clearing gupdchk(0) and storing
