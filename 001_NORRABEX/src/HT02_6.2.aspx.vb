@@ -1014,9 +1014,12 @@ Public Class HT02画6
             ' way.
             If pm.gB2 = 0 Then
                 db_HT01.Connect("kokuho", "kokuho", "kokuho", -1)
-                db_HT01.ExecuteSql5(sSQL, -1)
-                db_HT01.Disconnect()
-                db_HT01.Dispose()
+                Try
+                    db_HT01.ExecuteSql5(sSQL, -1)
+                Finally
+                    db_HT01.Disconnect()
+                    db_HT01.Dispose()
+                End Try
             End If
 
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "組合特定", "入力処理　別添２（変更申請）（キャンセル）", "")

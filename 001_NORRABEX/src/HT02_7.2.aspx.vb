@@ -927,10 +927,13 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
             If pm.gB2 = 0 Then
                 'データベース接続
                 odbc.Connect("kokuho", "kokuho", "<password>", -1)
-                odbc.ExecuteSql5(SQLCmd, -1)
-                'データベース切断
-                odbc.Disconnect()
-                odbc.Dispose()
+                Try
+                    odbc.ExecuteSql5(SQLCmd, -1)
+                    'データベース切断
+                Finally
+                    odbc.Disconnect()
+                    odbc.Dispose()
+                End Try
             End If
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "組合特定", "入力処理　別添２（変更申請）（キャンセル）", "")
         End If

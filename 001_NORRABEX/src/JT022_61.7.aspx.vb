@@ -442,9 +442,12 @@ Partial Public Class JT022画61
                 ' The delete runs only when pm.gB22 = 0. With any other value the rows stay, but
                 ' the cancel is still logged below.
                 Call Mydb.Connect("kokuho", "kokuho", "kokuho", -1)
-                Call Mydb.ExecuteSql5(Sql_Update, -1)
-                Call Mydb.Disconnect()
-                Call Mydb.Dispose()
+                Try
+                    Call Mydb.ExecuteSql5(Sql_Update, -1)
+                Finally
+                    Call Mydb.Disconnect()
+                    Call Mydb.Dispose()
+                End Try
             End If
             Call cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "組合特定", "入力処理　別添２－２（１）（実績報告）（キャンセル）", "")
 

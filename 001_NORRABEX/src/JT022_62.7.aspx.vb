@@ -239,9 +239,12 @@ Partial Public Class JT022画62
             ' cancel is still logged below.
             If pm.gB22 = 0 Then
                 WOdbcDb.Connect("kokuho", "kokuho", "YOUR_DB_PASSWORD", -1)
-                WOdbcDb.ExecuteSql5(sSql, -1)
-                WOdbcDb.Disconnect()
-                WOdbcDb.Dispose()
+                Try
+                    WOdbcDb.ExecuteSql5(sSql, -1)
+                Finally
+                    WOdbcDb.Disconnect()
+                    WOdbcDb.Dispose()
+                End Try
             End If
 
             Call cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "組合特定", "入力処理　別添２－２（２）（実績報告）（キャンセル）", "")

@@ -349,9 +349,12 @@ Partial Public Class JT022画63
             ' either way.
             If pm.gB22 = 0 Then
                 osql.Connect("kokuho", "kokuho", "kokuho", -1)      'データベース接続文字列
-                osql.ExecuteSql5(sql, -1) 'Delete実行
-                osql.Disconnect()
-                osql.Dispose()
+                Try
+                    osql.ExecuteSql5(sql, -1) 'Delete実行
+                Finally
+                    osql.Disconnect()
+                    osql.Dispose()
+                End Try
             End If
             'ログ機能追加
             Call cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "組合特定", "入力処理　別添２－２（３）（実績報告）（キャンセル）", "")

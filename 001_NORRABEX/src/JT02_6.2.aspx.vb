@@ -964,9 +964,12 @@ Public Class JT02画6
             'B2の時DBUpdateを行わない
             If pm.gB2 = 0 Then
                 cn.Connect("kokuho", "kokuho", "DB_PASSWORD", -1)
-                cn.ExecuteSql5(SqlStr, -1)
-                cn.Disconnect()
-                cn.Dispose()
+                Try
+                    cn.ExecuteSql5(SqlStr, -1)
+                Finally
+                    cn.Disconnect()
+                    cn.Dispose()
+                End Try
             End If
             Call cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "組合特定", "入力処理　別添２（実績報告）（キャンセル）", "")
         End If

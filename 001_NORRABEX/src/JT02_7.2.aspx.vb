@@ -1186,9 +1186,12 @@ Public Class JT02画7
             ' The delete only runs while pm.gB2 is 0. The cancel log below is written either way.
             If pm.gB2 = 0 Then
                 db.Connect("kokuho", "kokuho", "kokuho", -1)
-                db.ExecuteSql5(Sql, -1)
-                db.Disconnect()
-                db.Dispose()
+                Try
+                    db.ExecuteSql5(Sql, -1)
+                Finally
+                    db.Disconnect()
+                    db.Dispose()
+                End Try
             End If
 
             'ログ出力
