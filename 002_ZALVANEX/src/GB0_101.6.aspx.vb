@@ -160,16 +160,22 @@ Partial Public Class GB0画101
                     If cm.Refer2("月年有無表", "FLG07", "TUKI ='" & gﾈﾝｹﾞﾂ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & " And DIV = 1", "") = 0 Then
                         ' The connection is opened only when a deletion will actually run.
                         db.Connect("kokuho", "kokuho", "DB_PASSWORD_PLACEHOLDER", -1)
-                        db.ExecuteSql5(Sql, -1)
-                        db.Disconnect()
-                        db.Dispose()
+                        Try
+                            db.ExecuteSql5(Sql, -1)
+                        Finally
+                            db.Disconnect()
+                            db.Dispose()
+                        End Try
                     End If
                 Else
                     If cm.Refer2("月年有無表", "FLG02", "TUKI ='" & gﾈﾝｹﾞﾂ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & " And DIV = 1", "") = 0 Then
                         db.Connect("kokuho", "kokuho", "DB_PASSWORD_PLACEHOLDER", -1)
-                        db.ExecuteSql5(Sql, -1)
-                        db.Disconnect()
-                        db.Dispose()
+                        Try
+                            db.ExecuteSql5(Sql, -1)
+                        Finally
+                            db.Disconnect()
+                            db.Dispose()
+                        End Try
                     End If
                 End If
             End If

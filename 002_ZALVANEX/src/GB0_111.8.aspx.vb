@@ -180,16 +180,22 @@ Partial Public Class GB0画111
                     ' = 1. Any other result leaves both tables untouched.
                     If cm.Refer2("月年有無表", "FLG07", "TUKI ='" & gﾈﾝｹﾞﾂ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & " And DIV = 1", "") = 0 Then          'H29決算時は新月年有無表参照 2017/05/23
                         odbc.Connect("kokuho", "kokuho", "kokuho", -1)
-                        odbc.ExecuteSql5(WSQL, -1)
-                        odbc.Disconnect()
-                        odbc.Dispose()
+                        Try
+                            odbc.ExecuteSql5(WSQL, -1)
+                        Finally
+                            odbc.Disconnect()
+                            odbc.Dispose()
+                        End Try
                     End If
                 Else
                     If cm.Refer2("月年有無表", "FLG02", "TUKI ='" & gﾈﾝｹﾞﾂ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & " And DIV = 1", "") = 0 Then             'DpSSのため画面が複数表示されることを考慮して病床数連番は1で検索 2017/05/19
                         odbc.Connect("kokuho", "kokuho", "kokuho", -1)
-                        odbc.ExecuteSql5(WSQL, -1)
-                        odbc.Disconnect()
-                        odbc.Dispose()
+                        Try
+                            odbc.ExecuteSql5(WSQL, -1)
+                        Finally
+                            odbc.Disconnect()
+                            odbc.Dispose()
+                        End Try
                     End If        'H29予算/決算年間更新 2017/05/19
                 End If
 

@@ -154,18 +154,24 @@ Partial Public Class GB0画81
                         ' checked when TUKI is April or May and the first four characters of NENDO
                         ' and TUKI differ; FLG02 is checked in every other case.
                         D.Connect("kokuho", "kokuho", "YOUR_DB_PASSWORD", -1)
-                        D.ExecuteSql5(sql, -1)
-                        D.Disconnect()
-                        D.Dispose()
+                        Try
+                            D.ExecuteSql5(sql, -1)
+                        Finally
+                            D.Disconnect()
+                            D.Dispose()
+                        End Try
                     End If
                 Else
                     '                                                                                       速報
                     If cm.Refer2("月年有無表", "FLG02", "TUKI ='" & gﾈﾝｹﾞﾂ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & " And DIV = 1", "") = 0 Then
                         ' Same delete as above, used when the FLG02 check applies.
                         D.Connect("kokuho", "kokuho", "YOUR_DB_PASSWORD", -1)
-                        D.ExecuteSql5(sql, -1)
-                        D.Disconnect()
-                        D.Dispose()
+                        Try
+                            D.ExecuteSql5(sql, -1)
+                        Finally
+                            D.Disconnect()
+                            D.Dispose()
+                        End Try
                     End If
                 End If
             End If

@@ -195,9 +195,12 @@ Partial Public Class GB0画82
                         ' The connection is opened only on the delete path, so a cancel that
                         ' deletes nothing makes no ODBC connection.
                         odbc.Connect("kokuho", "kokuho", "YOUR_DB_PASSWORD", -1)
-                        odbc.ExecuteSql5(Sql, -1)
-                        odbc.Disconnect()
-                        odbc.Dispose()
+                        Try
+                            odbc.ExecuteSql5(Sql, -1)
+                        Finally
+                            odbc.Disconnect()
+                            odbc.Dispose()
+                        End Try
                     End If
 
                 Else
@@ -210,9 +213,12 @@ Partial Public Class GB0画82
                             "")
                     If Kbn = 0 Then
                         odbc.Connect("kokuho", "kokuho", "YOUR_DB_PASSWORD", -1)
-                        odbc.ExecuteSql5(Sql, -1)
-                        odbc.Disconnect()
-                        odbc.Dispose()
+                        Try
+                            odbc.ExecuteSql5(Sql, -1)
+                        Finally
+                            odbc.Disconnect()
+                            odbc.Dispose()
+                        End Try
                     End If
                 End If
 

@@ -159,16 +159,22 @@ Partial Public Class GB0画91
                     ' leaves the records in place, and the cancel is still logged.
                     If cm.Refer2("月年有無表", "FLG07", "TUKI ='" & gﾈﾝｹﾞﾂ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & " And DIV = 1", "") = 0 Then
                         db.Connect("kokuho", "kokuho", "kokuho", -1)       'ODBCデータベースへのオープン
-                        db.ExecuteSql5(msql, -1)                   'データの更新
-                        db.Disconnect()                            'ODBCデータベースへクローズ
-                        db.Dispose()
+                        Try
+                            db.ExecuteSql5(msql, -1)                   'データの更新
+                        Finally
+                            db.Disconnect()                            'ODBCデータベースへクローズ
+                            db.Dispose()
+                        End Try
                     End If
                 Else
                     If cm.Refer2("月年有無表", "FLG02", "TUKI ='" & gﾈﾝｹﾞﾂ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & " And DIV = 1", "") = 0 Then
                         db.Connect("kokuho", "kokuho", "kokuho", -1)       'ODBCデータベースへのオープン
-                        db.ExecuteSql5(msql, -1)                   'データの更新
-                        db.Disconnect()                            'ODBCデータベースへクローズ
-                        db.Dispose()
+                        Try
+                            db.ExecuteSql5(msql, -1)                   'データの更新
+                        Finally
+                            db.Disconnect()                            'ODBCデータベースへクローズ
+                            db.Dispose()
+                        End Try
                     End If
                 End If
 

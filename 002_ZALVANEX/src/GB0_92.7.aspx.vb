@@ -173,17 +173,23 @@ Partial Public Class GB0画92
                     '月年有無表FLG07
                     If cm.Refer2("月年有無表", "FLG07", "TUKI ='" & gﾈﾝｹﾞﾂ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & " And DIV = 1", "") = 0 Then
                         Db1.Connect("kokuho", "kokuho", "YOUR_DB_PASSWORD", -1)
-                        Db1.ExecuteSql5(SQL_STRING, -1)
-                        Db1.Disconnect()
-                        Db1.Dispose()
+                        Try
+                            Db1.ExecuteSql5(SQL_STRING, -1)
+                        Finally
+                            Db1.Disconnect()
+                            Db1.Dispose()
+                        End Try
                     End If
                 Else
                     '月年有無表FLG02
                     If cm.Refer2("月年有無表", "FLG02", "TUKI ='" & gﾈﾝｹﾞﾂ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & " And DIV = 1", "") = 0 Then
                         Db1.Connect("kokuho", "kokuho", "YOUR_DB_PASSWORD", -1)
-                        Db1.ExecuteSql5(SQL_STRING, -1)
-                        Db1.Disconnect()
-                        Db1.Dispose()
+                        Try
+                            Db1.ExecuteSql5(SQL_STRING, -1)
+                        Finally
+                            Db1.Disconnect()
+                            Db1.Dispose()
+                        End Try
                     End If
                 End If
             End If

@@ -43,9 +43,12 @@ Partial Public Class GC0画53
 
                 If cm.Refer2("月年有無表", "FLG03", "TUKI ='" & gﾈﾝｹﾞﾂ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & " And DIV = 1", "") = 0 Then
                     odbc.Connect("kokuho", "kokuho", "<db-password>", -1)
-                    odbc.ExecuteSql5(q, -1)
-                    odbc.Disconnect()
-                    odbc.Dispose()
+                    Try
+                        odbc.ExecuteSql5(q, -1)
+                    Finally
+                        odbc.Disconnect()
+                        odbc.Dispose()
+                    End Try
                 End If
             End If
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝｹﾞﾂ, HNM.Text, "事業月報", "入力処理　Ｃ表（３）（キャンセル）", "")

@@ -174,9 +174,12 @@ Partial Public Class GC0画61
                     ' The connection is opened only when the batch will run, so a refused delete
                     ' costs no connection.
                     OdbcIf.Connect("kokuho", "kokuho", "kokuho", -1)
-                    OdbcIf.ExecuteSql5(sql, -1)
-                    OdbcIf.Disconnect()
-                    OdbcIf.Dispose()
+                    Try
+                        OdbcIf.ExecuteSql5(sql, -1)
+                    Finally
+                        OdbcIf.Disconnect()
+                        OdbcIf.Dispose()
+                    End Try
                 End If
 
             End If

@@ -70,9 +70,12 @@ Partial Public Class GF0画61
                 ' written.
                 If cm.Refer2("月年有無表", "FLG06", "TUKI ='" & gﾈﾝｹﾞﾂ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & " And DIV = 1", "") = 0 Then
                     cb.Connect("kokuho", "kokuho", "YOUR_DB_PASSWORD", -1)
-                    cb.ExecuteSql5(strSQLMSG, -1)
-                    cb.Disconnect()
-                    cb.Dispose()
+                    Try
+                        cb.ExecuteSql5(strSQLMSG, -1)
+                    Finally
+                        cb.Disconnect()
+                        cb.Dispose()
+                    End Try
                 End If
             End If
             ''－－－－－－－－－－－－－－－－－－－－－－－－－－

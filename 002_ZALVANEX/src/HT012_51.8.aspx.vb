@@ -321,9 +321,12 @@ Partial Public Class HT012画51
             ' Rows are deleted only when gB22 is 0. The cancel log below is written either way.
             If pm.gB22 = 0 Then
                 idb.Connect("kokuho", "kokuho", "kokuho", -1)
-                idb.ExecuteSql5(sSql, -1)
-                idb.Disconnect()
-                idb.Dispose()
+                Try
+                    idb.ExecuteSql5(sSql, -1)
+                Finally
+                    idb.Disconnect()
+                    idb.Dispose()
+                End Try
             End If
             'ログの書き込み
             Call cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝｹﾞﾂ, HNM.Text, "組合特定", "入力処理　別添１－２（１）（キャンセル）", "")

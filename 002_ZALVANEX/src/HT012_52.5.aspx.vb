@@ -263,9 +263,12 @@ Partial Public Class HT012画52
             ' way.
             If pm.gB22 = 0 Then  '更新しない 
                 odb.Connect("kokuho", "kokuho", "DB_PASSWORD_PLACEHOLDER", -1)
-                odb.ExecuteSql5(sSql, -1)
-                odb.Disconnect()
-                odb.Dispose()
+                Try
+                    odb.ExecuteSql5(sSql, -1)
+                Finally
+                    odb.Disconnect()
+                    odb.Dispose()
+                End Try
             End If
 
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝｹﾞﾂ, HNM.Text, "組合特定", "入力処理　別添１－２（２）（キャンセル）", "")

@@ -306,9 +306,12 @@ Partial Public Class HT012画53
             ' way.
             If pm.gB22 = 0 Then
                 cdbsv.Connect("kokuho", "kokuho", "kokuho", -1)
-                cdbsv.ExecuteSql5(retSql, -1)
-                cdbsv.Disconnect()
-                cdbsv.Dispose()
+                Try
+                    cdbsv.ExecuteSql5(retSql, -1)
+                Finally
+                    cdbsv.Disconnect()
+                    cdbsv.Dispose()
+                End Try
             End If
             ' The "（キャンセル）" suffix is the only thing that separates a cancel entry from the
             ' saved-exit entry written above.

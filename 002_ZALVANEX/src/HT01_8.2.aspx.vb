@@ -1026,9 +1026,12 @@ Partial Public Class HT01画8
                 " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & ";"
             If pm.gB2 = 0 Then
                 MyDa.Connect("kokuho", "kokuho", "kokuho", -1)
-                MyDa.ExecuteSql5(strsql, -1)
-                MyDa.Disconnect()
-                MyDa.Dispose()
+                Try
+                    MyDa.ExecuteSql5(strsql, -1)
+                Finally
+                    MyDa.Disconnect()
+                    MyDa.Dispose()
+                End Try
             End If
             Call cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝｹﾞﾂ, HNM.Text, "組合特定", "入力処理　別添１（キャンセル）", "")
         End If

@@ -57,9 +57,12 @@ Partial Public Class GC0画52
                     ' Disconnect and Dispose after ExecuteSql5 so the batch runs on an open
                     ' connection.
                     CT0.Connect("kokuho", "kokuho", "<password>", -1)
-                    CT0.ExecuteSql5(SSQL, -1)
-                    CT0.Disconnect()
-                    CT0.Dispose()
+                    Try
+                        CT0.ExecuteSql5(SSQL, -1)
+                    Finally
+                        CT0.Disconnect()
+                        CT0.Dispose()
+                    End Try
                 End If
             End If
             ' This logs every cancel, whether or not any rows were deleted.

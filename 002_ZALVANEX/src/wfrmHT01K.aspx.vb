@@ -1061,10 +1061,13 @@ Public Class HT01画9
             If pm.gB2 = 0 Then
                 ObjOdbc.Connect("kokuho", "kokuho", "YOUR_DB_PASSWORD", -1)
 
-                ObjOdbc.ExecuteSql5(StrSql, -1)
+                Try
+                    ObjOdbc.ExecuteSql5(StrSql, -1)
 
-                ObjOdbc.Disconnect()
-                ObjOdbc.Dispose()
+                Finally
+                    ObjOdbc.Disconnect()
+                    ObjOdbc.Dispose()
+                End Try
 
             End If
 
