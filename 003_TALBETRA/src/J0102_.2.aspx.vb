@@ -975,9 +975,12 @@ Public Class J0102画
             ' The row is deleted only while FLG36 in 実績有無表 is 0. Any other value keeps the row.
             If 締め状況 = 0 Then
                 KYDB.Connect("kokuho", "kokuho", "kokuho", -1)
-                KYDB.ExecuteSql5(strSql, -1)
-                KYDB.Disconnect()
-                KYDB.Dispose()
+                Try
+                    KYDB.ExecuteSql5(strSql, -1)
+                Finally
+                    KYDB.Disconnect()
+                    KYDB.Dispose()
+                End Try
             End If
 
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式１－２（キャンセル）", "")

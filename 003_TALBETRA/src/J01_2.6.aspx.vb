@@ -481,9 +481,12 @@ Partial Public Class J01画2
             '''暫定 mod end
             If cm.Refer2("実績有無表", "FLG35", "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 cn.Connect("kokuho", "kokuho", "kokuho", -1)           ''//コネクト
-                cn.ExecuteSql5(SqlCmd, -1)
-                cn.Disconnect()
-                cn.Dispose()
+                Try
+                    cn.ExecuteSql5(SqlCmd, -1)
+                Finally
+                    cn.Disconnect()
+                    cn.Dispose()
+                End Try
             End If
             cm.Log_Put(guserid, CStr(gﾈﾝﾄﾞ), CStr(gﾈﾝﾄﾞ), HNM.Text, "実績報告", "入力処理　様式１（キャンセル）", "")
         End If

@@ -1034,10 +1034,13 @@ Partial Public Class J03画
             If Flg = 0 Then
                 db.Connect("kokuho", "kokuho", "kokuho", -1)
 
-                db.ExecuteSql5(sqldel, -1)
+                Try
+                    db.ExecuteSql5(sqldel, -1)
 
-                db.Disconnect()
-                db.Dispose()
+                Finally
+                    db.Disconnect()
+                    db.Dispose()
+                End Try
 
             End If
             ' The cancel is logged whether or not the delete ran.

@@ -300,9 +300,12 @@ Partial Public Class J04画
             '実績有無表で未提出の場合、初回データを削除する
             If cm.Refer2("実績有無表", "FLG02", "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 G.Connect("kokuho", "kokuho", "YOUR_DB_PASSWORD", -1)
-                G.ExecuteSql5(sql, -1)
-                G.Disconnect()
-                G.Dispose()
+                Try
+                    G.ExecuteSql5(sql, -1)
+                Finally
+                    G.Disconnect()
+                    G.Dispose()
+                End Try
             End If
             cm.Log_Put(guserid, CStr(gﾈﾝﾄﾞ), CStr(gﾈﾝﾄﾞ), HNM.Text, "実績報告", "入力処理　様式４（キャンセル）", "")
         End If

@@ -251,9 +251,12 @@ Partial Public Class J0501H画
                 ' The delete uses its own connection without a transaction and is a single
                 ' statement.
                 dbHelper.Connect("kokuho", "kokuho", "YOUR_DB_PASSWORD", -1)
-                dbHelper.ExecuteSql5(sql, -1)
-                dbHelper.Disconnect()
-                dbHelper.Dispose()
+                Try
+                    dbHelper.ExecuteSql5(sql, -1)
+                Finally
+                    dbHelper.Disconnect()
+                    dbHelper.Dispose()
+                End Try
             End If
             ' The cancel is logged whether or not the delete ran.
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式５－１（補助）（キャンセル）", "")

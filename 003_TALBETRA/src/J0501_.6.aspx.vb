@@ -578,11 +578,14 @@ Partial Public Class J0501画
                          & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ _
                          & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 Odbc.Connect("kokuho", "kokuho", "kokuho", -1)
-                Odbc.ExecuteSql5(SQLstr, -1)
-                Odbc.Disconnect()
-                ' The connection here is opened and closed only for the delete. It is disposed
-                ' right away because it is not shared with any transaction.
-                Odbc.Dispose()
+                Try
+                    Odbc.ExecuteSql5(SQLstr, -1)
+                Finally
+                    Odbc.Disconnect()
+                    ' The connection here is opened and closed only for the delete. It is disposed
+                    ' right away because it is not shared with any transaction.
+                    Odbc.Dispose()
+                End Try
             End If
             '---------------------------------------------------------------------
             'ログファイル出力

@@ -961,10 +961,13 @@ Public Class J0502H画
             ' value keeps it.
             If cnt = 0 Then
                 db.Connect("kokuho", "kokuho", "YOUR_DB_PASSWORD", -1)              ' データベースに接続
-                db.ExecuteSql5(stSQL, -1)
-                db.Disconnect()
+                Try
+                    db.ExecuteSql5(stSQL, -1)
+                Finally
+                    db.Disconnect()
 
-                db.Dispose()                                                                  ' データベースの廃棄
+                    db.Dispose()                                                                  ' データベースの廃棄
+                End Try
             End If
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式５－２（補助）（キャンセル）", "")
         End If

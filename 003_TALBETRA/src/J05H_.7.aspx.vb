@@ -193,9 +193,12 @@ Partial Public Class J05H画
             ' Unlike the UPDATE, this delete has no HCD range.
             If flg69 = 0 Then
                 odbc.Connect("kokuho", "kokuho", "kokuho", -1)
-                odbc.ExecuteSql5(wrkstr, -1)
-                odbc.Disconnect()
-                odbc.Dispose()
+                Try
+                    odbc.ExecuteSql5(wrkstr, -1)
+                Finally
+                    odbc.Disconnect()
+                    odbc.Dispose()
+                End Try
             End If
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式５（補助表）（キャンセル）", "")
         End If

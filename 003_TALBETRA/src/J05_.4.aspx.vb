@@ -477,9 +477,12 @@ Partial Public Class J05画
             ' Only a FLG07 of 0 deletes the row; any other value keeps it.
             If wFLG07 = 0 Then      '０の場合にデータ抹消
                 Odbc.Connect("kokuho", "kokuho", "YOUR_DB_PASSWORD", -1)
-                Odbc.ExecuteSql5(StrSql, -1)
-                Odbc.Disconnect()
-                Odbc.Dispose()
+                Try
+                    Odbc.ExecuteSql5(StrSql, -1)
+                Finally
+                    Odbc.Disconnect()
+                    Odbc.Dispose()
+                End Try
             End If
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式５（キャンセル）", "")
         End If

@@ -119,9 +119,12 @@ Partial Public Class J06001Z画
             ' and insurer.
             If cm.Refer2("実績有無表", "FLG215", "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 new_cn.Connect("kokuho", "kokuho", "<password>", -1)
-                new_cn.ExecuteSql5(SQL, -1)
-                new_cn.Disconnect()
-                new_cn.Dispose()
+                Try
+                    new_cn.ExecuteSql5(SQL, -1)
+                Finally
+                    new_cn.Disconnect()
+                    new_cn.Dispose()
+                End Try
             End If
             'ログ
             Call cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式６（１）（続紙）（キャンセル）", "")

@@ -338,9 +338,12 @@ Partial Public Class J06002画
             Dim sebFLG As Decimal = cm.Refer2("実績有無表", "FLG76", "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "")
             If sebFLG = 0 Then
                 Call db1.Connect("kokuho", "kokuho", "kokuho", -1)
-                Call db1.ExecuteSql5(delString, -1)
-                Call db1.Disconnect()
-                Call db1.Dispose()
+                Try
+                    Call db1.ExecuteSql5(delString, -1)
+                Finally
+                    Call db1.Disconnect()
+                    Call db1.Dispose()
+                End Try
             End If
             Call cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式６（２）（キャンセル）", "")
         End If

@@ -443,9 +443,12 @@ Partial Public Class J06003画
                 ' Rows are deleted only when Refer2 returns 0 for FLG85 of 実績有無表; otherwise they
                 ' stay in both tables.
                 db_main.Connect("kokuho", "kokuho", "kokuho", -1)
-                db_main.ExecuteSql5(sql1, -1)
-                db_main.Disconnect()
-                db_main.Dispose()
+                Try
+                    db_main.ExecuteSql5(sql1, -1)
+                Finally
+                    db_main.Disconnect()
+                    db_main.Dispose()
+                End Try
             End If
 
             ' The cancel is logged whether or not rows were deleted.

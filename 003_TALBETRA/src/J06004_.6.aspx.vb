@@ -323,10 +323,13 @@ Partial Public Class J06004画
                 'コネクト
                 cn.Connect("kokuho", "kokuho", "kokuho", -1)
                 '更新     
-                cn.ExecuteSql5(wkSql, -1)
-                'ディスコネクト
-                cn.Disconnect()
-                cn.Dispose()
+                Try
+                    cn.ExecuteSql5(wkSql, -1)
+                    'ディスコネクト
+                Finally
+                    cn.Disconnect()
+                    cn.Dispose()
+                End Try
 
             End If
 

@@ -519,11 +519,14 @@ Partial Public Class J06005画
             ' value keeps both tables as they are.
             If wCnt = 0 Then
                 cn.Connect("kokuho", "kokuho", "kokuho")
-                cn.ExecuteSql5(Sql_Str)
-                cn.Disconnect()
-                ' cn is connected, disconnected and disposed only when wCnt is 0. Otherwise the
-                ' new OdbcDbIf is never connected.
-                cn.Dispose()
+                Try
+                    cn.ExecuteSql5(Sql_Str)
+                Finally
+                    cn.Disconnect()
+                    ' cn is connected, disconnected and disposed only when wCnt is 0. Otherwise the
+                    ' new OdbcDbIf is never connected.
+                    cn.Dispose()
+                End Try
             End If
 
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式６（５）（キャンセル）", "")

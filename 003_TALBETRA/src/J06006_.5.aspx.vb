@@ -527,11 +527,14 @@ Partial Public Class J06006画
                 Db.Connect("kokuho", "kokuho", "kokuho", -1)
 
                 ' SQLを実行
-                Db.ExecuteSql5(sql, -1)
+                Try
+                    Db.ExecuteSql5(sql, -1)
 
-                'DBの切断
-                Db.Disconnect()
-                Db.Dispose()
+                    'DBの切断
+                Finally
+                    Db.Disconnect()
+                    Db.Dispose()
+                End Try
             End If
             ' Logged even when FLG77 is not 0 and nothing was deleted.
             Call cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式６（６）（キャンセル）", "")

@@ -770,9 +770,12 @@ Public Class J0600B画
             ' The delete runs only when 実績有無表.FLG41 is 0 for this year, prefecture and insurer.
             If cm.Refer2("実績有無表", "FLG41", "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 objDB.Connect("kokuho", "kokuho", "kokuho", -1)
-                objDB.ExecuteSql5(SQL, -1)
-                objDB.Disconnect()
-                objDB.Dispose()
+                Try
+                    objDB.ExecuteSql5(SQL, -1)
+                Finally
+                    objDB.Disconnect()
+                    objDB.Dispose()
+                End Try
             End If
 
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式第６－Ｂ（キャンセル）", "")

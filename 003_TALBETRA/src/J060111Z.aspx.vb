@@ -780,9 +780,12 @@ Public Class J06011Z画
             ' Otherwise the unsaved record stays.
             If cm.Refer2("実績有無表", "FLG216", "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 db.Connect("kokuho", "kokuho", "kokuho", -1)
-                db.ExecuteSql5(sql, -1)
-                db.Disconnect()
-                db.Dispose()
+                Try
+                    db.ExecuteSql5(sql, -1)
+                Finally
+                    db.Disconnect()
+                    db.Dispose()
+                End Try
             End If
             Call cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式６－１（１）続紙（キャンセル）", "")
         End If

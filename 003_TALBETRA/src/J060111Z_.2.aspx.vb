@@ -1092,9 +1092,12 @@ Public Class J060111Z画
             ' reads 0; otherwise only the cancel is logged.
             If cm.Refer2("実績有無表", "FLG246", "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 cnDB.Connect("kokuho", "kokuho", "kokuho", -1)
-                cnDB.ExecuteSql5(strSQL, -1)
-                cnDB.Disconnect()
-                cnDB.Dispose()
+                Try
+                    cnDB.ExecuteSql5(strSQL, -1)
+                Finally
+                    cnDB.Disconnect()
+                    cnDB.Dispose()
+                End Try
             End If
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式６－１（１－１）続紙（キャンセル）", "")
         End If

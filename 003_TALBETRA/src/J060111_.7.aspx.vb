@@ -337,9 +337,12 @@ Partial Public Class J060111画
             ' otherwise they are kept.
             If cm.Refer2("実績有無表", "FLG245", "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = False Then
                 Call Odbc1.Connect("kokuho", "kokuho", "YOUR_DB_PASSWORD", -1)
-                Call Odbc1.ExecuteSql5(DtClr, -1)
-                Odbc1.Disconnect()
-                Odbc1.Dispose()
+                Try
+                    Call Odbc1.ExecuteSql5(DtClr, -1)
+                Finally
+                    Odbc1.Disconnect()
+                    Odbc1.Dispose()
+                End Try
             End If
 
             Call cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式６－１（１－１）（キャンセル）", "")

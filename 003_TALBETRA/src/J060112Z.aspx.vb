@@ -928,9 +928,12 @@ Public Class J060112Z画
             If cm.Refer2("実績有無表", "FLG264", "NENDO =" & "'" & gﾈﾝﾄﾞ & "'" & " And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
 
                 db_exec.Connect("kokuho", "kokuho", "YOUR_DB_PASSWORD", -1)
-                db_exec.ExecuteSql5(sql, -1)
-                db_exec.Disconnect()
-                db_exec.Dispose()
+                Try
+                    db_exec.ExecuteSql5(sql, -1)
+                Finally
+                    db_exec.Disconnect()
+                    db_exec.Dispose()
+                End Try
 
             End If
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式６－１（その１－２）（続紙）（キャンセル）", "")

@@ -373,11 +373,14 @@ Partial Public Class J060112画
 			' logged.
 			If cm.Refer2("実績有無表", "FLG263", "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
 				db_sakusei.Connect("kokuho", "kokuho", "kokuho", -1)
-				db_sakusei.ExecuteSql5(SqlString, -1)
-				' The connection is opened and closed only inside this branch. When nothing is
-				' deleted, no connection is made.
-				db_sakusei.Disconnect()
-				db_sakusei.Dispose()
+				Try
+    				db_sakusei.ExecuteSql5(SqlString, -1)
+    				' The connection is opened and closed only inside this branch. When nothing is
+    				' deleted, no connection is made.
+				Finally
+    				db_sakusei.Disconnect()
+    				db_sakusei.Dispose()
+				End Try
 			End If
 
 			'ログ

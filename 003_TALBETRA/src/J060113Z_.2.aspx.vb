@@ -966,9 +966,12 @@ Partial Public Class J060113Z画
             ' is written.
             If cm.Refer2("実績有無表", g有無FLG, "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 db.Connect("kokuho", "kokuho", "DB_PASSWORD", -1)
-                db.ExecuteSql5(Strsql, -1)
-                db.Disconnect()
-                db.Dispose()
+                Try
+                    db.ExecuteSql5(Strsql, -1)
+                Finally
+                    db.Disconnect()
+                    db.Dispose()
+                End Try
             End If
             'ログ出力
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　" & g様式名 & "（キャンセル）", "")

@@ -374,9 +374,12 @@ Partial Public Class J060113画
                 dbDel.Connect("kokuho", "kokuho", "kokuho", -1)
                 ' Both DELETE statements go in one batch through a separate connection, with no
                 ' transaction here.
-                dbDel.ExecuteSql5(sql, -1)
-                dbDel.Disconnect()
-                dbDel.Dispose()
+                Try
+                    dbDel.ExecuteSql5(sql, -1)
+                Finally
+                    dbDel.Disconnect()
+                    dbDel.Dispose()
+                End Try
             End If
 
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式６－１（その１－３）（キャンセル）", "")

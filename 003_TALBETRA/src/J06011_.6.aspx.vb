@@ -587,12 +587,15 @@ Partial Public Class J06011画
                 'データベース接続開始
                 odbc.Connect("kokuho", "kokuho", "kokuho", -1)
                 '実績有無をクリアする
-                odbc.ExecuteSql5(sql, -1)
-                'データベース接続解除
-                odbc.Disconnect()
-                ' There is no Try here, so if ExecuteSql5 throws, the connection is not closed by
-                ' this block.
-                odbc.Dispose()
+                Try
+                    odbc.ExecuteSql5(sql, -1)
+                    'データベース接続解除
+                Finally
+                    odbc.Disconnect()
+                    ' There is no Try here, so if ExecuteSql5 throws, the connection is not closed by
+                    ' this block.
+                    odbc.Dispose()
+                End Try
             End If
 
             ' ログ

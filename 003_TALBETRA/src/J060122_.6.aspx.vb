@@ -457,9 +457,12 @@ Partial Public Class J060122画
                 ' Both deletes go in one batch, since each statement ends with ";". Unlike the
                 ' updates, they do not limit HCD to 300 to 887.
                 db.Connect("kokuho", "kokuho", "kokuho", -1)
-                db.ExecuteSql5(sql, -1)
-                db.Disconnect()
-                db.Dispose()
+                Try
+                    db.ExecuteSql5(sql, -1)
+                Finally
+                    db.Disconnect()
+                    db.Dispose()
+                End Try
             End If
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式６－１（その２－２）（キャンセル）", "")
         End If

@@ -402,9 +402,12 @@ Partial Public Class J060123画
             ' Rows are deleted only when FLG356 in 実績有無表 is 0 for this key.
             If cm.Refer2("実績有無表", "FLG356", "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 Call db.Connect("kokuho", "kokuho", "YOUR_DB_PASSWORD", -1)
-                Call db.ExecuteSql5(Del_SQL, -1)
-                Call db.Disconnect()
-                Call db.Dispose()
+                Try
+                    Call db.ExecuteSql5(Del_SQL, -1)
+                Finally
+                    Call db.Disconnect()
+                    Call db.Dispose()
+                End Try
             End If
 
             'ログ

@@ -885,9 +885,12 @@ Partial Public Class J060124画
             '実績有無表チェック
             If cm.Refer2("実績有無表", "FLG375", "NENDO =" & "'" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 db.Connect("kokuho", "kokuho", "DB_PASSWORD", -1)
-                db.ExecuteSql5(sql, -1)
-                db.Disconnect()
-                db.Dispose()
+                Try
+                    db.ExecuteSql5(sql, -1)
+                Finally
+                    db.Disconnect()
+                    db.Dispose()
+                End Try
             End If
             'ログ書き込み
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, Me.HNM.Text, "実績報告", "入力処理　様式６－１（その２－４）（キャンセル）", "")

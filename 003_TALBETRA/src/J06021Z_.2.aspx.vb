@@ -852,9 +852,12 @@ Public Class J06021Z画
             ' cancelling keeps the row.
             If (cm.Refer2("実績有無表", "FLG217", "NENDO ='" & gﾈﾝﾄﾞ & "'" & " And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "")) = 0 Then
                 cnJS06.Connect("kokuho", "kokuho", "<DB_PASSWORD>", -1)
-                cnJS06.ExecuteSql5(strSQL02, -1)
-                cnJS06.Disconnect()
-                cnJS06.Dispose()
+                Try
+                    cnJS06.ExecuteSql5(strSQL02, -1)
+                Finally
+                    cnJS06.Disconnect()
+                    cnJS06.Dispose()
+                End Try
             End If
 
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, ﾒﾆｭｰnm, "入力処理　様式６－２（１）続紙（キャンセル）", "")

@@ -899,9 +899,12 @@ Public Class J06022画
             strSQL &= " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & ";"
             If cm.Refer2("実績有無表", "FLG79", "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 db.Connect("kokuho", "kokuho", "<ODBC_PASSWORD>", -1)
-                db.ExecuteSql5(strSQL, -1)
-                db.Disconnect()
-                db.Dispose()
+                Try
+                    db.ExecuteSql5(strSQL, -1)
+                Finally
+                    db.Disconnect()
+                    db.Dispose()
+                End Try
             End If
             'ログ出力
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式６－２（２）（キャンセル）", "")

@@ -58,9 +58,12 @@ Partial Public Class J06031画
             ' written either way.
             If cm.Refer2("実績有無表", "FLG27", "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 da1.Connect("kokuho", "kokuho", "YOUR_DB_PASSWORD", -1)
-                da1.ExecuteSql5(s病院, -1)
-                da1.Disconnect()
-                da1.Dispose()
+                Try
+                    da1.ExecuteSql5(s病院, -1)
+                Finally
+                    da1.Disconnect()
+                    da1.Dispose()
+                End Try
             End If
             'ログ出力******************************
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式６－３（１）（キャンセル）", "")

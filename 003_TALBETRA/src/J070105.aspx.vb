@@ -287,9 +287,12 @@ Partial Public Class J07015画
                 ' The delete runs only when cm.Refer2 returns 0 for FLG15 of this key in 実績有無表.
                 ' Otherwise the stored data is kept.
                 odbc.Connect("kokuho", "kokuho", "DB_PASSWORD", -1)
-                odbc.ExecuteSql5(msg, -1)
-                odbc.Disconnect()
-                odbc.Dispose()
+                Try
+                    odbc.ExecuteSql5(msg, -1)
+                Finally
+                    odbc.Disconnect()
+                    odbc.Dispose()
+                End Try
             End If
             Call cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式７－１（５）（キャンセル）", "")
         End If

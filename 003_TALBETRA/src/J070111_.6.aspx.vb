@@ -280,9 +280,12 @@ Partial Public Class J070111画
             ' outside any transaction.
             If no = 0 Then
                 upd1.Connect("kokuho", "kokuho", "kokuho", -1)
-                upd1.ExecuteSql5(cmd1, -1)
-                upd1.Disconnect()
-                upd1.Dispose()
+                Try
+                    upd1.ExecuteSql5(cmd1, -1)
+                Finally
+                    upd1.Disconnect()
+                    upd1.Dispose()
+                End Try
             End If
             ' Logged on every cancel, whether or not the row was deleted.
             Call cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式７－１（１－１）（キャンセル）", "")

@@ -278,9 +278,12 @@ Partial Public Class J070112画
             ' Otherwise the row is kept, but the cancel is still logged.
             If Refer2("実績有無表", Trbl, "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 dbio.Connect("kokuho", "kokuho", "kokuho", -1)
-                dbio.ExecuteSql5(StrSql, -1)
-                dbio.Disconnect()
-                dbio.Dispose()
+                Try
+                    dbio.ExecuteSql5(StrSql, -1)
+                Finally
+                    dbio.Disconnect()
+                    dbio.Dispose()
+                End Try
             End If
 
             ' The cancel entry is logged whether or not the delete ran.

@@ -398,9 +398,12 @@ Partial Public Class J07011F画
             If cm.Refer2("実績有無表", "FLG10", "NENDO ='" & gﾈﾝﾄﾞ & "'" &
                       " And TCD = " & Me.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & Me.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 dbSqlCan.Connect("kokuho", "kokuho", "kokuho", -1)
-                dbSqlCan.ExecuteSql5(strSqlCan, -1)
-                dbSqlCan.Disconnect()
-                dbSqlCan.Dispose()
+                Try
+                    dbSqlCan.ExecuteSql5(strSqlCan, -1)
+                Finally
+                    dbSqlCan.Disconnect()
+                    dbSqlCan.Dispose()
+                End Try
             End If
 
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式７－１（１）附表（キャンセル）", "")

@@ -300,9 +300,12 @@ Partial Public Class J07011画
             ' HCD. Any other result keeps it.
             If cm.Refer2("実績有無表", "FLG14", "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 dbClass.Connect("kokuho", "kokuho", "kokuho", -1)
-                dbClass.ExecuteSql5(strDeleteSql, -1)
-                dbClass.Disconnect()
-                dbClass.Dispose()
+                Try
+                    dbClass.ExecuteSql5(strDeleteSql, -1)
+                Finally
+                    dbClass.Disconnect()
+                    dbClass.Dispose()
+                End Try
             End If
 
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式７－１（１）（キャンセル）", "")

@@ -309,9 +309,12 @@ Partial Public Class J07013画
             If FLGCT = 0 Then
                 CN.Connect("kokuho", "kokuho", "YOUR_DB_PASSWORD", -1)
                 ' The delete runs on its own connection, outside any transaction.
-                CN.ExecuteSql5(sqlstr, -1)
-                CN.Disconnect()
-                CN.Dispose()
+                Try
+                    CN.ExecuteSql5(sqlstr, -1)
+                Finally
+                    CN.Disconnect()
+                    CN.Dispose()
+                End Try
             End If
             '--------------------------------------------------------------------------
             'ログ登録

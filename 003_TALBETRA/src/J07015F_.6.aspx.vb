@@ -201,9 +201,12 @@ Partial Public Class J07015F画
             ' deletes go in one batch without a transaction.
             If cm.Refer2("実績有無表", "FLG63", "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 objDb.Connect("kokuho", "kokuho", "kokuho", -1)
-                objDb.ExecuteSql5(strDel, -1)
-                objDb.Disconnect()
-                objDb.Dispose()
+                Try
+                    objDb.ExecuteSql5(strDel, -1)
+                Finally
+                    objDb.Disconnect()
+                    objDb.Dispose()
+                End Try
             End If
 
             Call cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式７－１（５）附表（キャンセル）", "")

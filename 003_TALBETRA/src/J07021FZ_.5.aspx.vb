@@ -392,9 +392,12 @@ Partial Public Class J07021FZ画
                 Db.Connect("kokuho", "kokuho", "kokuho", -1)
                 ' Both DELETE statements are sent as one batch, removing the JISY08F21F and
                 ' JISY08F22F rows for the key together.
-                Db.ExecuteSql5(sdel, -1)
-                Db.Disconnect()
-                Db.Dispose()
+                Try
+                    Db.ExecuteSql5(sdel, -1)
+                Finally
+                    Db.Disconnect()
+                    Db.Dispose()
+                End Try
             End If
 
 

@@ -372,10 +372,13 @@ Partial Public Class J070221画
 
                 dbIf.Connect("kokuho", "kokuho", "YOUR_DB_PASSWORD", -1)
 
-                dbIf.ExecuteSql5(vSql, -1)
+                Try
+                    dbIf.ExecuteSql5(vSql, -1)
 
-                dbIf.Disconnect()
-                dbIf.Dispose()
+                Finally
+                    dbIf.Disconnect()
+                    dbIf.Dispose()
+                End Try
             End If
 
             ' ログ記録（更新）

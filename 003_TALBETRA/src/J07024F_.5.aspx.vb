@@ -198,9 +198,12 @@ Partial Public Class J07024F画
                 db_appl.Connect("kokuho", "kokuho", "kokuho", -1)
 
                 ' Both deletes go in one call, and no transaction is opened here.
-                db_appl.ExecuteSql5(Sql_Delete & Sql_Delete_Where & Sql_Delete2, -1)
-                db_appl.Disconnect()
-                db_appl.Dispose()
+                Try
+                    db_appl.ExecuteSql5(Sql_Delete & Sql_Delete_Where & Sql_Delete2, -1)
+                Finally
+                    db_appl.Disconnect()
+                    db_appl.Dispose()
+                End Try
             End If
 
             'ログ情報出力

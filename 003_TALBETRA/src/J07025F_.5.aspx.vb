@@ -181,9 +181,12 @@ Partial Public Class J07025F画
             ' returns 0; otherwise they stay.
             If cm.Refer2("実績有無表", "FLG64", "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 dbKOKUHO.Connect("kokuho", "kokuho", "kokuho", -1)
-                dbKOKUHO.ExecuteSql5(strSQL, -1)
-                dbKOKUHO.Disconnect()
-                dbKOKUHO.Dispose()
+                Try
+                    dbKOKUHO.ExecuteSql5(strSQL, -1)
+                Finally
+                    dbKOKUHO.Disconnect()
+                    dbKOKUHO.Dispose()
+                End Try
             End If
             ' The cancellation is logged whether or not rows were deleted.
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式７－２（５）附表（キャンセル）", "")

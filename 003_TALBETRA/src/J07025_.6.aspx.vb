@@ -286,9 +286,12 @@ Partial Public Class J07025画
                          "") = 0 Then
                 dbcls.Connect("kokuho", "kokuho", "kokuho", -1)
                 ' This delete runs outside any transaction and is final once it succeeds.
-                dbcls.ExecuteSql5(SqlStmt, -1)
-                dbcls.Disconnect()
-                dbcls.Dispose()
+                Try
+                    dbcls.ExecuteSql5(SqlStmt, -1)
+                Finally
+                    dbcls.Disconnect()
+                    dbcls.Dispose()
+                End Try
             End If
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式７－２（５）（キャンセル）", "")
         End If

@@ -193,9 +193,12 @@ Partial Public Class J07026F画
                                                " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
 
                 Db1.Connect("kokuho", "kokuho", "kokuho", -1)
-                Db1.ExecuteSql5(sql01, -1)
-                Db1.Disconnect()
-                Db1.Dispose()
+                Try
+                    Db1.ExecuteSql5(sql01, -1)
+                Finally
+                    Db1.Disconnect()
+                    Db1.Dispose()
+                End Try
             End If
 
             'ログ保存

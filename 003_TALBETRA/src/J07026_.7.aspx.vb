@@ -285,9 +285,12 @@ Partial Public Class J07026画
                 objDb.Connect("kokuho", "kokuho", "DB_PASSWORD", -1)
                 ' Runs on its own connection with no transaction, apart from any save made
                 ' earlier.
-                objDb.ExecuteSql5(sSQL, -1)
-                objDb.Disconnect()
-                objDb.Dispose()
+                Try
+                    objDb.ExecuteSql5(sSQL, -1)
+                Finally
+                    objDb.Disconnect()
+                    objDb.Dispose()
+                End Try
             End If
 
             'ログ書き込み関数Call

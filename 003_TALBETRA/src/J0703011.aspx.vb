@@ -340,10 +340,13 @@ Partial Public Class J070311画
             ' delete has no UPDCHK or HCD range condition.
             If cm.Refer2("実績有無表", WK_LogMsg2, "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 dbc.Connect("kokuho", "kokuho", "kokuho", -1)
-                dbc.ExecuteSql5(WK_Sql, -1)
-                dbc.Disconnect()
-                ' A separate connection, opened only for this delete, is closed and disposed here.
-                dbc.Dispose()
+                Try
+                    dbc.ExecuteSql5(WK_Sql, -1)
+                Finally
+                    dbc.Disconnect()
+                    ' A separate connection, opened only for this delete, is closed and disposed here.
+                    dbc.Dispose()
+                End Try
             End If
             'ログイン情報とともにDBに書き込む 3/16
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", WK_LogMsg1 & "（キャンセル）", "")

@@ -294,9 +294,12 @@ Partial Public Class J07031画
             If strCount = 0 Then
                 odbc.Connect("kokuho", "kokuho", "kokuho")
                 ' This delete runs on its own connection and outside any transaction.
-                vRet = odbc.ExecuteSql5(strSQL)
-                odbc.Disconnect()
-                odbc.Dispose()
+                Try
+                    vRet = odbc.ExecuteSql5(strSQL)
+                Finally
+                    odbc.Disconnect()
+                    odbc.Dispose()
+                End Try
             End If
             ' The cancel is logged whether or not a row was deleted.
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式７－３（１）（キャンセル）")

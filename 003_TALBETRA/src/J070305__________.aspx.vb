@@ -287,9 +287,12 @@ Partial Public Class J07035画
                 ' Runs on its own connection outside any transaction. It is connected, used and
                 ' disposed only inside this If.
                 Kousin.Connect("kokuho", "kokuho", "kokuho", -1)
-                Kousin.ExecuteSql5(strSql, -1)         '更新実行
-                Kousin.Disconnect()
-                Kousin.Dispose()
+                Try
+                    Kousin.ExecuteSql5(strSql, -1)         '更新実行
+                Finally
+                    Kousin.Disconnect()
+                    Kousin.Dispose()
+                End Try
             End If
 
             ' Logged whether or not the delete above ran.

@@ -258,9 +258,12 @@ Partial Public Class J070311F画
             If cm.Refer2("実績有無表", strFlg, "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & "", "") = 0 Then
                 db.Connect("kokuho", "kokuho", "PASSWORD", -1)
                 ' Both DELETE statements go in one call, separated by semicolons.
-                db.ExecuteSql5(SQL, -1)
-                db.Disconnect()
-                db.Dispose()
+                Try
+                    db.ExecuteSql5(SQL, -1)
+                Finally
+                    db.Disconnect()
+                    db.Dispose()
+                End Try
             End If
             ' The cancel is logged whether or not any rows were deleted.
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", strGamen & "（キャンセル）", "")

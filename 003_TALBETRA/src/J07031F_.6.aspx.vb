@@ -359,9 +359,12 @@ Partial Public Class J07031F画
                             "TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And " & _
                             "HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 Db.Connect("kokuho", "kokuho", "kokuho", -1)
-                Db.ExecuteSql5(Sql, -1)
-                Db.Disconnect()
-                Db.Dispose()
+                Try
+                    Db.ExecuteSql5(Sql, -1)
+                Finally
+                    Db.Disconnect()
+                    Db.Dispose()
+                End Try
             End If
 
             ' ログイン更新

@@ -336,9 +336,12 @@ Partial Public Class J07032F画
             ' prefecture and insurer. Otherwise they stay, and only the cancel is logged.
             If cm.Refer2("実績有無表", "FLG22", "NENDO =" & "'" & gﾈﾝﾄﾞ & "' " & "And " & "TCD" & " = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And " & "HCD" & " = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 db.Connect("kokuho", "kokuho", "<password>", -1)
-                db.ExecuteSql5(strSql, -1)
-                db.Disconnect()
-                db.Dispose()
+                Try
+                    db.ExecuteSql5(strSql, -1)
+                Finally
+                    db.Disconnect()
+                    db.Dispose()
+                End Try
             End If
             Call cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式７－３（２）附表（キャンセル）", "")
 

@@ -259,9 +259,12 @@ Partial Public Class J07032画
             ' prefecture and insurer. Any other result keeps the row.
             If cm.Refer2("実績有無表", "FLG23", "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 dbi.Connect("kokuho", "kokuho", "YOUR_DB_PASSWORD", -1)
-                dbi.ExecuteSql5(strsql, -1)
-                dbi.Disconnect()
-                dbi.Dispose()
+                Try
+                    dbi.ExecuteSql5(strsql, -1)
+                Finally
+                    dbi.Disconnect()
+                    dbi.Dispose()
+                End Try
             End If
 
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式７－３（２）（キャンセル）", "")

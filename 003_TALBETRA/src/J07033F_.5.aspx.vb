@@ -228,10 +228,13 @@ Partial Public Class J07033F画
                 ' any other result keeps the rows. Both statements go in one ExecuteSql5 call,
                 ' outside any transaction.
                 cn.Connect("kokuho", "kokuho", "kokuho", -1)
-                cn.ExecuteSql5(strSql, -1)
-                cn.Disconnect() 'DB切断
+                Try
+                    cn.ExecuteSql5(strSql, -1)
+                Finally
+                    cn.Disconnect() 'DB切断
 
-                cn.Dispose() 'リソース解放
+                    cn.Dispose() 'リソース解放
+                End Try
             End If
 
             '**** 20140320 時間計測ログ出力処理 --------------------------------

@@ -276,9 +276,12 @@ Partial Public Class J07033画
             If cm.Refer2("実績有無表", "FLG208", "NENDO ='" & gﾈﾝﾄﾞ & "'" &
                          " And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 dbaccess.Connect("kokuho", "kokuho", "kokuho", -1)
-                dbaccess.ExecuteSql5(t, -1)
-                dbaccess.Disconnect()
-                dbaccess.Dispose()
+                Try
+                    dbaccess.ExecuteSql5(t, -1)
+                Finally
+                    dbaccess.Disconnect()
+                    dbaccess.Dispose()
+                End Try
             End If
             ' The cancel is logged whether or not the draft row was deleted.
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式７－３（３）（キャンセル）", "")

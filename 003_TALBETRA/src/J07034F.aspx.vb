@@ -139,9 +139,12 @@ Partial Public Class J07034F画
             Dim kyssituch As Decimal = cm.Refer2("実績有無表", "FLG209", "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "")
             If kyssituch = 0 Then
                 Odbc.Connect()
-                Odbc.ExecuteSql5(Sql, -1)
-                Odbc.Disconnect()
-                Odbc.Dispose()
+                Try
+                    Odbc.ExecuteSql5(Sql, -1)
+                Finally
+                    Odbc.Disconnect()
+                    Odbc.Dispose()
+                End Try
             End If
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式７－３（４）附表（キャンセル）", "")
         End If

@@ -249,9 +249,12 @@ Partial Public Class J07034画
             If cm.Refer2("実績有無表", "FLG210", "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 Obj_OdbcDbIf.Connect("kokuho", "kokuho", "DB_PASSWORD", -1)
                 ' No transaction is opened here, so the delete stands on its own.
-                Obj_OdbcDbIf.ExecuteSql5(jis0933table, -1)
-                Obj_OdbcDbIf.Disconnect()
-                Obj_OdbcDbIf.Dispose()
+                Try
+                    Obj_OdbcDbIf.ExecuteSql5(jis0933table, -1)
+                Finally
+                    Obj_OdbcDbIf.Disconnect()
+                    Obj_OdbcDbIf.Dispose()
+                End Try
             End If
             ' The "（キャンセル）" suffix is the only thing in the log entry that tells a cancel apart
             ' from a normal exit.

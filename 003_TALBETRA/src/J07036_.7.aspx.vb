@@ -285,9 +285,12 @@ Partial Public Class J07036画
             If cm.Refer2("実績有無表", "FLG49", "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then '更新していない場合には
                 'データベースオープン
                 db_cn.Connect("kokuho", "kokuho", "<db-password>", -1)
-                db_cn.ExecuteSql5(sql, -1)
-                db_cn.Disconnect()
-                db_cn.Dispose()
+                Try
+                    db_cn.ExecuteSql5(sql, -1)
+                Finally
+                    db_cn.Disconnect()
+                    db_cn.Dispose()
+                End Try
             End If
             ' The cancel entry is logged whether or not the delete ran.
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式７－３（６）（キャンセル）", "")

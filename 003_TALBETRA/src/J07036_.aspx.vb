@@ -142,9 +142,12 @@ Partial Public Class J07036F画
             ' and only the log is written.
             If cm.Refer2("実績有無表", "FLG74", "NENDO ='" & CStr(gﾈﾝﾄﾞ) & "' And TCD = " & CStr(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " And HCD = " & CStr(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ), "") = 0 Then
                 odbcDB.Connect("kokuho", "kokuho", "kokuho", -1)
-                odbcDB.ExecuteSql5(sSql, -1)
-                odbcDB.Disconnect()
-                odbcDB.Dispose()
+                Try
+                    odbcDB.ExecuteSql5(sSql, -1)
+                Finally
+                    odbcDB.Disconnect()
+                    odbcDB.Dispose()
+                End Try
             End If
             cm.Log_Put(guserid, CStr(gﾈﾝﾄﾞ), CStr(gﾈﾝﾄﾞ), HNM.Text, "実績報告", "入力処理　様式７－３（６）附表（キャンセル）", "")
         End If

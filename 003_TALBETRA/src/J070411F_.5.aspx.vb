@@ -230,10 +230,13 @@ Partial Public Class J070411F画
                       "HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 '実績報告へ
                 db.Connect("kokuho", "kokuho", "DB_PASSWORD", -1)    'DBへ接続
-                db.ExecuteSql5(Sql, -1)                              'テーブル更新
-                db.Disconnect()                                      'DB切断
+                Try
+                    db.ExecuteSql5(Sql, -1)                              'テーブル更新
+                Finally
+                    db.Disconnect()                                      'DB切断
 
-                db.Dispose()                                         'リソースの解放
+                    db.Dispose()                                         'リソースの解放
+                End Try
             End If
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", LogWrite & "（キャンセル）", "")
         End If

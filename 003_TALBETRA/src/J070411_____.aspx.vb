@@ -338,9 +338,12 @@ Partial Public Class J070411画
 
                 odb210.Connect("kokuho", "kokuho", "kokuho", -1)
                 ' Runs on its own connection with no transaction, separate from any save.
-                odb210.ExecuteSql5(sql210, -1)
-                odb210.Disconnect()
-                odb210.Dispose()
+                Try
+                    odb210.ExecuteSql5(sql210, -1)
+                Finally
+                    odb210.Disconnect()
+                    odb210.Dispose()
+                End Try
             End If
 
             ' The cancel path is logged with "（キャンセル）" appended to the menu text, so it can be

@@ -307,9 +307,12 @@ Partial Public Class J07041F画
                          " And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & _
                          " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then        '実績報告No追加 2019/1/6
                 MyDB.Connect("kokuho", "kokuho", "<db-password>")
-                MyDB.ExecuteSql5(SQLw)
-                MyDB.Disconnect()
-                MyDB.Dispose()
+                Try
+                    MyDB.ExecuteSql5(SQLw)
+                Finally
+                    MyDB.Disconnect()
+                    MyDB.Dispose()
+                End Try
             End If
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式７－４（１）附表（キャンセル）", "")
         End If

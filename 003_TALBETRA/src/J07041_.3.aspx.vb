@@ -918,9 +918,12 @@ Partial Public Class J07041画
                   "Where NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & ";"
             If cm.Refer2("実績有無表", "FLG50", "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 OdbcDb.Connect("kokuho", "kokuho", "kokuho", -1)
-                OdbcDb.ExecuteSql5(sql, -1)
-                OdbcDb.Disconnect()
-                OdbcDb.Dispose()
+                Try
+                    OdbcDb.ExecuteSql5(sql, -1)
+                Finally
+                    OdbcDb.Disconnect()
+                    OdbcDb.Dispose()
+                End Try
             End If
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式７－４（１）（キャンセル）", "")
         End If

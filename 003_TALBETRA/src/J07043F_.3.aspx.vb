@@ -202,9 +202,12 @@ Partial Public Class J07043F画
             ' The delete runs only when cm.Refer2 returns 0 for FLG211; otherwise the rows stay.
             If cm.Refer2("実績有無表", "FLG211", "NENDO ='" & CStr(gﾈﾝﾄﾞ) & "' And TCD = " & CStr(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " And HCD = " & CStr(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ), "") = 0 Then
                 dbsql.Connect("kokuho", "kokuho", "kokuho", -1)
-                dbsql.ExecuteSql5(SqlText, -1)
-                dbsql.Disconnect()
-                dbsql.Dispose()
+                Try
+                    dbsql.ExecuteSql5(SqlText, -1)
+                Finally
+                    dbsql.Disconnect()
+                    dbsql.Dispose()
+                End Try
             End If
             Call cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式７－４（３）附表（キャンセル）", "")
         End If

@@ -298,9 +298,12 @@ Partial Public Class J07043画
                 OdbcDb.Connect("kokuho", "kokuho", "kokuho", -1)
                 ' This runs outside any transaction, on its own connection, and only on the cancel
                 ' path.
-                OdbcDb.ExecuteSql5(sql, -1)
-                OdbcDb.Disconnect()
-                OdbcDb.Dispose()
+                Try
+                    OdbcDb.ExecuteSql5(sql, -1)
+                Finally
+                    OdbcDb.Disconnect()
+                    OdbcDb.Dispose()
+                End Try
             End If
 
             ' The log entry differs from the saved path only by the cancel suffix, so both paths

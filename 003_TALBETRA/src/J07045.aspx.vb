@@ -281,9 +281,12 @@ Partial Public Class J07045画
             If cm.Refer2("実績有無表", "FLG51", "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ _
             & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 dbDB.Connect("kokuho", "kokuho", "kokuho", -1)
-                dbDB.ExecuteSql5(strSQL, -1)
-                dbDB.Disconnect()
-                dbDB.Dispose()
+                Try
+                    dbDB.ExecuteSql5(strSQL, -1)
+                Finally
+                    dbDB.Disconnect()
+                    dbDB.Dispose()
+                End Try
             End If
             Call cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式７－４（５）（キャンセル）", "")
         End If

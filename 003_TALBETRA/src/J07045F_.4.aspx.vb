@@ -160,9 +160,12 @@ Partial Public Class J07045F画
             ' prefecture and insurer.
             If cm.Refer2("実績有無表", "FLG66", "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 odb.Connect("kokuho", "kokuho", "kokuho", -1)
-                odb.ExecuteSql5(sql, -1)
-                odb.Disconnect()
-                odb.Dispose()
+                Try
+                    odb.ExecuteSql5(sql, -1)
+                Finally
+                    odb.Disconnect()
+                    odb.Dispose()
+                End Try
             End If
             cm.Log_Put(guserid, CStr(gﾈﾝﾄﾞ), CStr(gﾈﾝﾄﾞ), HNM.Text, "実績報告", "入力処理　様式７－４（５）附表（キャンセル）", "")
         End If

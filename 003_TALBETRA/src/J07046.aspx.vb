@@ -275,9 +275,12 @@ Partial Public Class J07046画
             ' prefecture and insurer. Otherwise the row stays and only the cancel is logged.
             If cm.Refer2("実績有無表", "FLG52", "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 cnn.Connect("kokuho", "kokuho", "PASSWORD_PLACEHOLDER", -1)
-                cnn.ExecuteSql5(SQL_TEXT, -1)
-                cnn.Disconnect()
-                cnn.Dispose()
+                Try
+                    cnn.ExecuteSql5(SQL_TEXT, -1)
+                Finally
+                    cnn.Disconnect()
+                    cnn.Dispose()
+                End Try
             End If
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式７－４（６）（キャンセル）", "")
         End If

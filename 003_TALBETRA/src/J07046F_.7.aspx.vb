@@ -254,9 +254,12 @@ Partial Public Class J07046F画
             ' cm.Refer2 returns 0 for FLG75 on this year, prefecture and insurer.
             If cm.Refer2("実績有無表", "FLG75", "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 cn.Connect("kokuho", "kokuho", "kokuho", -1)
-                cn.ExecuteSql5(sSql, -1)
-                cn.Disconnect()
-                cn.Dispose()
+                Try
+                    cn.ExecuteSql5(sSql, -1)
+                Finally
+                    cn.Disconnect()
+                    cn.Dispose()
+                End Try
 
             End If
 

@@ -181,9 +181,12 @@ Partial Public Class J0801F画
             ' logged either way.
             If cm.Refer2("実績有無表", "FLG17", "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 dbDef.Connect("kokuho", "kokuho", "kokuho", -1)
-                dbDef.ExecuteSql5(wSql, -1)
-                dbDef.Disconnect()
-                dbDef.Dispose()
+                Try
+                    dbDef.ExecuteSql5(wSql, -1)
+                Finally
+                    dbDef.Disconnect()
+                    dbDef.Dispose()
+                End Try
             End If
             Call cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式８－１附表（キャンセル）", "")
 

@@ -264,10 +264,13 @@ Partial Public Class J0801画
             If Refer2("実績有無表", "FLG21", "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 odbc.Connect("kokuho", "kokuho", "kokuho", -1)
 
-                odbc.ExecuteSql5(sql, -1)
+                Try
+                    odbc.ExecuteSql5(sql, -1)
 
-                odbc.Disconnect()
-                odbc.Dispose()
+                Finally
+                    odbc.Disconnect()
+                    odbc.Dispose()
+                End Try
             End If
 
             ' The cancellation is logged whether or not the row was deleted.

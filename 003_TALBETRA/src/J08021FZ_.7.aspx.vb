@@ -179,9 +179,12 @@ Partial Public Class J08021FZ画
             ' kept and only the cancel is logged.
             If cm.Refer2("実績有無表", "FLG214", "NENDO ='" & gﾈﾝﾄﾞ & "'" & " And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 dbcm.Connect("kokuho", "kokuho", "kokuho", -1)
-                dbcm.ExecuteSql5(sql1, -1)
-                dbcm.Disconnect()
-                dbcm.Dispose()
+                Try
+                    dbcm.ExecuteSql5(sql1, -1)
+                Finally
+                    dbcm.Disconnect()
+                    dbcm.Dispose()
+                End Try
             End If
 
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式８－２（１）附表続紙（キャンセル）", "")

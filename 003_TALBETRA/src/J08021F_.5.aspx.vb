@@ -177,9 +177,12 @@ Partial Public Class J08021F画
             If cm.Refer2("実績有無表", "FLG18", "NENDO ='" & gﾈﾝﾄﾞ & "' " &
                          "And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 Call odbc.Connect("kokuho", "kokuho", "DB_PASSWORD", -1)
-                Call odbc.ExecuteSql5(strSQL_Delete, -1)
-                Call odbc.Disconnect()
-                Call odbc.Dispose()
+                Try
+                    Call odbc.ExecuteSql5(strSQL_Delete, -1)
+                Finally
+                    Call odbc.Disconnect()
+                    Call odbc.Dispose()
+                End Try
             End If
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式８－２（１）附表（キャンセル）", "")
         End If

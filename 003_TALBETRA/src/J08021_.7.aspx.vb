@@ -293,11 +293,14 @@ Partial Public Class J08021画
                 ' Unlike the update, this delete checks neither UPDCHK nor the HCD range. It
                 ' removes the row for this NENDO, TCD and HCD whatever its contents, but only when
                 ' cm.Refer2 returned 0 for FLG53 of that key.
-                odbc.ExecuteSql5(sql, -1)
-                'データベースの切断
-                odbc.Disconnect()
-                'オブジェクトの廃棄
-                odbc.Dispose()
+                Try
+                    odbc.ExecuteSql5(sql, -1)
+                    'データベースの切断
+                Finally
+                    odbc.Disconnect()
+                    'オブジェクトの廃棄
+                    odbc.Dispose()
+                End Try
 
             End If
             ' The "(キャンセル)" suffix separates cancel entries in the log from the plain return

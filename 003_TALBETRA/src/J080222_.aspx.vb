@@ -285,9 +285,12 @@ Partial Public Class J08022画
             ' insurer returns 0. Otherwise the cancel only writes the log entry.
             If cm.Refer2("実績有無表", "FLG61", "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 ocDbIf.Connect("kokuho", "kokuho", "YOUR_DB_PASSWORD", -1)
-                ocDbIf.ExecuteSql5(sql, -1)
-                ocDbIf.Disconnect()
-                ocDbIf.Dispose()
+                Try
+                    ocDbIf.ExecuteSql5(sql, -1)
+                Finally
+                    ocDbIf.Disconnect()
+                    ocDbIf.Dispose()
+                End Try
             End If
             ' The cancel is logged whether or not a row was deleted.
             cm.Log_Put(Me.guserid, Me.gﾈﾝﾄﾞ, Me.gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式８－２（２）（キャンセル）", "")

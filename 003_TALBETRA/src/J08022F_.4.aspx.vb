@@ -157,10 +157,13 @@ Partial Public Class J08022F画
             If cm.Refer2("実績有無表", "FLG60", "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 'データベースへ接続
                 db.Connect("kokuho", "kokuho", "PASSWORD_PLACEHOLDER", -1)
-                db.ExecuteSql5(sql, -1)
-                'データベース接続解除
-                db.Disconnect()
-                db.Dispose()
+                Try
+                    db.ExecuteSql5(sql, -1)
+                    'データベース接続解除
+                Finally
+                    db.Disconnect()
+                    db.Dispose()
+                End Try
             End If
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式８－２（２）附表（キャンセル）", "")
         End If

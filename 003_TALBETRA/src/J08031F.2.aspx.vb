@@ -185,9 +185,12 @@ Partial Public Class J08031F画
             If iAns = 0 Then
                 Odbc.Connect("kokuho", "kokuho", "<DB_PASSWORD>", -1)
                 ' Both DELETE statements are sent as one batch without a transaction.
-                Odbc.ExecuteSql5(sSql, -1)
-                Odbc.Disconnect()
-                Odbc.Dispose()
+                Try
+                    Odbc.ExecuteSql5(sSql, -1)
+                Finally
+                    Odbc.Disconnect()
+                    Odbc.Dispose()
+                End Try
             End If
 
             '直ちにログを書き込む

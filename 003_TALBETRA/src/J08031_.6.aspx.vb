@@ -285,9 +285,12 @@ Partial Public Class J08031画
             If cm.Refer2("実績有無表", "FLG56", "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 CN.Connect("kokuho", "kokuho", "kokuho", -1)
                 ' The delete runs on its own connection, outside any transaction.
-                CN.ExecuteSql5(SqlStr, -1)
-                CN.Disconnect()
-                CN.Dispose()
+                Try
+                    CN.ExecuteSql5(SqlStr, -1)
+                Finally
+                    CN.Disconnect()
+                    CN.Dispose()
+                End Try
             End If
 
             'ログデータを更新

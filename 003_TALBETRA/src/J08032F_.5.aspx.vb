@@ -196,9 +196,12 @@ Partial Public Class J08032F画
             ' stay, but the cancel is still logged.
             If cm.Refer2("実績有無表", "FLG54", "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 objDB.Connect("kokuho", "kokuho", "kokuho", -1)
-                objDB.ExecuteSql5(strWork, -1)
-                objDB.Disconnect()
-                objDB.Dispose()
+                Try
+                    objDB.ExecuteSql5(strWork, -1)
+                Finally
+                    objDB.Disconnect()
+                    objDB.Dispose()
+                End Try
             End If
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式８－３（２）附表（キャンセル）", "")
         End If

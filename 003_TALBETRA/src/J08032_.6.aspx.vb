@@ -252,9 +252,12 @@ Partial Public Class J08032画
             ' delete has no HCD range.
             If cm.Refer2("実績有無表", "FLG55", "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then '追加
                 objDb.Connect("kokuho", "kokuho", "kokuho", -1) '追加
-                objDb.ExecuteSql5(SqlD, -1) '追加
-                objDb.Disconnect() '追加
-                objDb.Dispose() '追加
+                Try
+                    objDb.ExecuteSql5(SqlD, -1) '追加
+                Finally
+                    objDb.Disconnect() '追加
+                    objDb.Dispose() '追加
+                End Try
             End If
             ' The cancel log is written whether or not the delete ran.
             Call cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式８－３（２）（キャンセル）", "") '確認用ログ書込み

@@ -191,9 +191,12 @@ Partial Public Class J0804F画
                          "NENDO ='" & gﾈﾝﾄﾞ & "'" & " And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ &
                          " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 Dba.Connect("kokuho", "kokuho", "kokuho", -1)
-                Dba.ExecuteSql5(strsql, -1)
-                Dba.Disconnect()
-                Dba.Dispose()
+                Try
+                    Dba.ExecuteSql5(strsql, -1)
+                Finally
+                    Dba.Disconnect()
+                    Dba.Dispose()
+                End Try
             End If
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告",
                        "入力処理　様式８－４附表（キャンセル）", "")

@@ -271,9 +271,12 @@ Partial Public Class J0804画
                 con.Connect("kokuho", "kokuho", "your_password", -1)
                 ' A separate connection with no transaction, so the delete takes effect on its
                 ' own.
-                con.ExecuteSql5(Sql_Delete_Where, -1)
-                con.Disconnect()
-                con.Dispose()
+                Try
+                    con.ExecuteSql5(Sql_Delete_Where, -1)
+                Finally
+                    con.Disconnect()
+                    con.Dispose()
+                End Try
             End If
 
             ' The cancel is logged whether or not the row was deleted.

@@ -939,11 +939,14 @@ Partial Public Class J09001画
             If cm.Refer2("実績有無表", "FLG28", "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 db.Connect("kokuho", "kokuho", "DB_PASSWORD", -1)
 
-                db.ExecuteSql5(strSQL, -1)
+                Try
+                    db.ExecuteSql5(strSQL, -1)
 
-                db.Disconnect()
+                Finally
+                    db.Disconnect()
 
-                db.Dispose()
+                    db.Dispose()
+                End Try
 
             End If
 

@@ -714,9 +714,12 @@ Public Class J09002画
             If cm.Refer2("実績有無表", "FLG81", "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 ' The connection is opened only when the delete is to run.
                 Db1.Connect("kokuho", "kokuho", "kokuho", -1)
-                Db1.ExecuteSql5(Sql, -1)
-                Db1.Disconnect()
-                Db1.Dispose()
+                Try
+                    Db1.ExecuteSql5(Sql, -1)
+                Finally
+                    Db1.Disconnect()
+                    Db1.Dispose()
+                End Try
             End If
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式９（２）（キャンセル）", "")
 

@@ -585,9 +585,12 @@ Public Class J09004画
             ' On cancel, the row is deleted only when Refer2 returns 0 for FLG88.
             If cm.Refer2("実績有無表", "FLG88", "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 MyDb.Connect("kokuho", "kokuho", "kokuho")
-                MyDb.ExecuteSql5(str)
-                MyDb.Disconnect()
-                MyDb.Dispose()
+                Try
+                    MyDb.ExecuteSql5(str)
+                Finally
+                    MyDb.Disconnect()
+                    MyDb.Dispose()
+                End Try
             End If
 
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式９（４）（キャンセル）", "")

@@ -581,9 +581,12 @@ Public Class J09006画
             sq1 = "Delete From JISY10B Where NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & ";"
             If cm.Refer2("実績有無表", "FLG82", "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 bd.Connect("kokuho", "kokuho", "kokuho", -1)              'sqlserver接続
-                bd.ExecuteSql5(sq1, -1)
-                bd.Disconnect()
-                bd.Dispose()
+                Try
+                    bd.ExecuteSql5(sq1, -1)
+                Finally
+                    bd.Disconnect()
+                    bd.Dispose()
+                End Try
             End If
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式９（６）（キャンセル）", "")
         End If

@@ -315,9 +315,12 @@ Partial Public Class J090111画
             If ret = 0 Then
                 ' This connection is opened only when the delete will actually run.
                 cn.Connect("kokuho", "kokuho", "kokuho", -1)
-                cn.ExecuteSql5(sql_str, -1)
-                cn.Disconnect()
-                cn.Dispose()
+                Try
+                    cn.ExecuteSql5(sql_str, -1)
+                Finally
+                    cn.Disconnect()
+                    cn.Dispose()
+                End Try
             End If
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式９－１（その１－１）（キャンセル）", "")
 

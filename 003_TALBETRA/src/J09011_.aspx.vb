@@ -749,9 +749,12 @@ Public Class J09011画
             ' figures are kept.
             If decFLG29 = 0 Then
                 db.Connect("kokuho", "kokuho", "<db-password>", -1)
-                db.ExecuteSql5(strDel, -1)
-                db.Disconnect()
-                db.Dispose()
+                Try
+                    db.ExecuteSql5(strDel, -1)
+                Finally
+                    db.Disconnect()
+                    db.Dispose()
+                End Try
             End If
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式９－１（１）（キャンセル）", "")
         End If

@@ -216,9 +216,12 @@ Partial Public Class J090121画
             strDelete = "Delete From JISY1011 Where NENDO ='" & gﾈﾝﾄﾞ & "' And DIV = 01  And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & ";"
             If cm.Refer2("実績有無表", "FLG249", "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 odb.Connect("kokuho", "kokuho", "kokuho", -1)
-                odb.ExecuteSql5(strDelete, -1)     'ＳＱＬ文を発行します
-                odb.Disconnect()
-                odb.Dispose()
+                Try
+                    odb.ExecuteSql5(strDelete, -1)     'ＳＱＬ文を発行します
+                Finally
+                    odb.Disconnect()
+                    odb.Dispose()
+                End Try
             End If
             Call cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式９－１（その２－１）（キャンセル）", "")
         End If

@@ -229,9 +229,12 @@ Partial Public Class J090122画
             If cm.Refer2("実績有無表", "FLG358", "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 ' The rows are deleted only while FLG358 in 実績有無表 is 0.
                 Db.Connect("kokuho", "kokuho", "YOUR_DB_PASSWORD", -1)
-                Db.ExecuteSql5(Str, -1)
-                Db.Disconnect()
-                Db.Dispose()
+                Try
+                    Db.ExecuteSql5(Str, -1)
+                Finally
+                    Db.Disconnect()
+                    Db.Dispose()
+                End Try
             End If
 
             ' The cancel is logged even when FLG358 was set and nothing was deleted.

@@ -580,9 +580,12 @@ Public Class J09012画
             ' on cancel.
             If cm.Refer2("実績有無表", "FLG83", "NENDO ='" & gﾈﾝﾄﾞ & "' " & "And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " " & "And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 myDBA.Connect("kokuho", "kokuho", "kokuho", -1)
-                myDBA.ExecuteSql5(strSQL, -1)
-                myDBA.Disconnect()
-                myDBA.Dispose()
+                Try
+                    myDBA.ExecuteSql5(strSQL, -1)
+                Finally
+                    myDBA.Disconnect()
+                    myDBA.Dispose()
+                End Try
             End If
             ' ログ情報格納
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式９－１（２）（キャンセル）", "")

@@ -632,9 +632,12 @@ Public Class J10画
             ' TCD and HCD.
             If cm.Refer2("実績有無表", "FLG31", "NENDO ='" & gﾈﾝﾄﾞ & "' " & "And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " " & "And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 db.Connect("kokuho", "kokuho", "kokuho", -1)
-                db.ExecuteSql5(SqlStr, -1)
-                db.Disconnect()
-                db.Dispose()
+                Try
+                    db.ExecuteSql5(SqlStr, -1)
+                Finally
+                    db.Disconnect()
+                    db.Dispose()
+                End Try
             End If
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式１０（キャンセル）", "")
         End If

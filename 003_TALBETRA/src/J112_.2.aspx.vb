@@ -689,9 +689,12 @@ Public Class J112画
 
             If cm.Refer2("実績有無表", "FLG359", "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 db_appl.Connect("kokuho", "kokuho", "<password>", -1)
-                db_appl.ExecuteSql5(strSQL, -1)
-                db_appl.Disconnect()
-                db_appl.Dispose()
+                Try
+                    db_appl.ExecuteSql5(strSQL, -1)
+                Finally
+                    db_appl.Disconnect()
+                    db_appl.Dispose()
+                End Try
 
             End If
             'ログ書込み

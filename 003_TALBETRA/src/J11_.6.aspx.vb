@@ -464,10 +464,13 @@ Partial Public Class J11画
             If cm.Refer2("実績有無表", "FLG32", "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
 
                 dbcon.Connect("kokuho", "kokuho", "kokuho", -1)
-                dbcon.ExecuteSql5(cmd, -1)
-                dbcon.Disconnect()
+                Try
+                    dbcon.ExecuteSql5(cmd, -1)
+                Finally
+                    dbcon.Disconnect()
 
-                dbcon.Dispose()
+                    dbcon.Dispose()
+                End Try
             End If
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ,
             CStr(HNM.Text), "実績報告", "入力処理　様式１１（１）（キャンセル）", "")

@@ -642,11 +642,14 @@ Public Class JK44画
                 db.Connect("kokuho", "kokuho", "<DB_PASSWORD>", -1)
 
                 'レコードセットＯＰＥＮ＆データ取得
-                db.ExecuteSql5(strSQLcmd, -1)
+                Try
+                    db.ExecuteSql5(strSQLcmd, -1)
 
-                'データベースのクローズ処理
-                db.Disconnect()
-                db.Dispose()
+                    'データベースのクローズ処理
+                Finally
+                    db.Disconnect()
+                    db.Dispose()
+                End Try
             End If
 
             'ログ出力

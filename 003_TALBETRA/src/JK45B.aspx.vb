@@ -513,10 +513,13 @@ Public Class JK45B画
             sql = "Delete From JISK042B Where NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & ";"
             If cm.Refer2("実績有無表", "FLG40", "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 db.Connect("kokuho", "kokuho", "kokuho", -1)
-                db.ExecuteSql5(sql, -1)
+                Try
+                    db.ExecuteSql5(sql, -1)
 
-                db.Disconnect()
-                db.Dispose()
+                Finally
+                    db.Disconnect()
+                    db.Dispose()
+                End Try
             End If
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　交付要綱様式第４－５（別紙）（キャンセル）", "")
         End If

@@ -979,9 +979,12 @@ Public Class JNB0画1
                                " And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & _
                                " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 WLock.Connect("kokuho", "kokuho", "kokuho", -1)
-                WLock.ExecuteSql5(Wstr, -1)
-                WLock.Disconnect()
-                WLock.Dispose()
+                Try
+                    WLock.ExecuteSql5(Wstr, -1)
+                Finally
+                    WLock.Disconnect()
+                    WLock.Dispose()
+                End Try
             End If
             Call cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", _
                 "入力処理　実績年報Ｂ（キャンセル）", "")

@@ -1291,9 +1291,12 @@ Public Class JNG0画
             ' in 実績有無表 is 0 for the same key. Otherwise the row is left as stored.
             If cm.Refer2("実績有無表", "FLG06", "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 Db.Connect("kokuho", "kokuho", "YOUR_DB_PASSWORD", -1)
-                Db.ExecuteSql5(sql, -1)
-                Db.Disconnect()
-                Db.Dispose()
+                Try
+                    Db.ExecuteSql5(sql, -1)
+                Finally
+                    Db.Disconnect()
+                    Db.Dispose()
+                End Try
             End If
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　実績年報Ｇ（キャンセル）", "")
 

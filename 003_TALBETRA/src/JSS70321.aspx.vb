@@ -348,9 +348,12 @@ Partial Public Class J070321画
             If cm.Refer2("実績有無表", LOGKEY, "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 odbc.Connect("kokuho", "kokuho", "<password>", -1)
                 ' A single statement run without a transaction, on its own connection.
-                Call odbc.ExecuteSql5(sqlstr, -1)
-                Call odbc.Disconnect()
-                Call odbc.Dispose()
+                Try
+                    Call odbc.ExecuteSql5(sqlstr, -1)
+                Finally
+                    Call odbc.Disconnect()
+                    Call odbc.Dispose()
+                End Try
             End If
             ' The "（キャンセル）" suffix marks a cancel in the log, whether or not a row was deleted.
             Call cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, Me.HNM.Text, "実績報告", menu01 & "（キャンセル）", "")

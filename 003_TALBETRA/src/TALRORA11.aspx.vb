@@ -356,9 +356,12 @@ Partial Public Class TALRORA11画
             ' this insurer and year. Otherwise they are kept and only the cancel is logged.
             If cm.Refer2("実績有無表", "FLG04", "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 bCls.Connect("kokuho", "kokuho", "kokuho", -1)
-                Call bCls.ExecuteSql5(strSql, -1)
-                Call bCls.Disconnect()
-                bCls.Dispose()
+                Try
+                    Call bCls.ExecuteSql5(strSql, -1)
+                Finally
+                    Call bCls.Disconnect()
+                    bCls.Dispose()
+                End Try
             End If
             Call cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　実績年報Ｃ（１）（キャンセル）", "")
         End If

@@ -1036,9 +1036,12 @@ Public Class TALRORA12画
             If cm.Refer2("実績有無表", "FLG42", "NENDO =" & Chr(39) & gﾈﾝﾄﾞ & Chr(39) _
                                 & " And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 db.Connect("kokuho", "kokuho", "kokuho", -1)
-                db.ExecuteSql5(sqlstr, -1)
-                db.Disconnect()
-                db.Dispose()
+                Try
+                    db.ExecuteSql5(sqlstr, -1)
+                Finally
+                    db.Disconnect()
+                    db.Dispose()
+                End Try
             End If
 
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　実績年報Ｃ（２）（キャンセル）", "")

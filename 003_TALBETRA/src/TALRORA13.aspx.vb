@@ -355,10 +355,13 @@ Partial Public Class TALRORA13画
                 ' Runs only when Refer2 returns 0 for FLG43. The connection is opened, used and
                 ' released inside this block only.
                 ODBC.Connect("kokuho", "kokuho", "kokuho", -1)
-                ODBC.ExecuteSql5(strSQL, -1)
-                ODBC.Disconnect()
-                ' Dispose follows Disconnect because this OdbcDbIf is not used again.
-                ODBC.Dispose()
+                Try
+                    ODBC.ExecuteSql5(strSQL, -1)
+                Finally
+                    ODBC.Disconnect()
+                    ' Dispose follows Disconnect because this OdbcDbIf is not used again.
+                    ODBC.Dispose()
+                End Try
             End If
 
             'Log出力

@@ -842,11 +842,14 @@ Public Class TALRORA2画
                 cn.Connect("kokuho", "kokuho", "kokuho", -1)
 
                 'DELETE実行
-                cn.ExecuteSql5(strSQL1, -1)
+                Try
+                    cn.ExecuteSql5(strSQL1, -1)
 
-                'コネクションクローズ
-                cn.Disconnect()
-                cn.Dispose()
+                    'コネクションクローズ
+                Finally
+                    cn.Disconnect()
+                    cn.Dispose()
+                End Try
 
 
             End If

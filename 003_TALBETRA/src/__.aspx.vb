@@ -215,9 +215,12 @@ Partial Public Class J070321F画
             ' year and insurer returns 0.
             If cm.Refer2("実績有無表", s2, "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 wDB.Connect("kokuho", "kokuho", "YOUR_DB_PASSWORD", -1)
-                wDB.ExecuteSql5(strSql, -1)
-                wDB.Disconnect()
-                wDB.Dispose()
+                Try
+                    wDB.ExecuteSql5(strSql, -1)
+                Finally
+                    wDB.Disconnect()
+                    wDB.Dispose()
+                End Try
             End If
             ' 実績報告書更新ログ
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", s1 & "（キャンセル）", "")

@@ -327,9 +327,12 @@ Partial Public Class J06001画
             ' call, and no transaction is opened here.
             If cm.Refer2("実績有無表", "FLG24", "NENDO ='" + gﾈﾝﾄﾞ + "' And TCD = " + gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString + " And HCD = " + gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString, "") = 0 Then
                 dbs.Connect("kokuho", "kokuho", "<password>", -1)
-                dbs.ExecuteSql5(SQLStr, -1)
-                dbs.Disconnect()
-                dbs.Dispose()
+                Try
+                    dbs.ExecuteSql5(SQLStr, -1)
+                Finally
+                    dbs.Disconnect()
+                    dbs.Dispose()
+                End Try
             End If
 
             ' Logs the cancel separately from the normal exit above, whether or not rows were

@@ -365,8 +365,11 @@ Partial Public Class J060114画
             ' value keeps them, but the cancel is still logged.
             If Refer2("実績有無表", "FLG373", "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 Sc.Connect("kokuho", "kokuho", "kokuho", -1)
-                Sc.ExecuteSql5(Wstr, -1)
-                Sc.Disconnect() : Sc.Dispose()
+                Try
+                    Sc.ExecuteSql5(Wstr, -1)
+                Finally
+                    Sc.Disconnect() : Sc.Dispose()
+                End Try
             End If
             Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式６－１（その１－４）（キャンセル）", "")
         End If
