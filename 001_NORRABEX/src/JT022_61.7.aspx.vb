@@ -360,9 +360,9 @@ Partial Public Class JT022画61
         If Gamen_Check() = True Then
 
             '①データ更新処理
-            Data_Update()
+            If Data_Update() = False Then Exit Sub
             戻るボタン.OnClientClick = ""
-            ' Shown only when Data_Update returns without throwing.
+            ' Shown only when Data_Update returns True.
             JMsgBox("データ登録", "入力したデータを登録しました。")
             戻るボタン.Focus()
 

@@ -192,7 +192,7 @@ Partial Public Class JT022画62
         ' OnClientClick is cleared only after Data_Update returns. Button.OnClientClick lives in
         ' view state, so a later postback of 戻るボタン sees "" and finishes the entry instead of
         ' deleting it.
-        Call Data_Update()
+        If Data_Update() = False Then Exit Sub
         戻るボタン.OnClientClick = ""
         JMsgBox("データ登録", "入力したデータを登録しました。")
         戻るボタン.Focus()

@@ -290,7 +290,7 @@ Partial Public Class JT022画63
         ' Nothing is written when the screen check fails, and the back button keeps its client
         ' script.
         If Gamen_Check() = False Then Exit Sub
-        Call Data_Update()
+        If Data_Update() = False Then Exit Sub
 
         ' After a save the back button carries no client script. 戻るボタン_Click treats an empty
         ' OnClientClick as the saved case and skips deleting the entries.
