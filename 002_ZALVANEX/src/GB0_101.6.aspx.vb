@@ -95,7 +95,7 @@ Partial Public Class GB0画101
         ' Data_Update runs only when Gamen_Check returns True. Otherwise the screen stays as
         ' entered, with no message.
         If Gamen_Check() Then
-            Data_Update()
+            If Data_Update() = False Then Exit Sub
             ' An empty OnClientClick marks the data as saved. 戻るボタン_Click tests for this to take
             ' the normal return path instead of the cancel deletion.
             Me.戻るボタン.OnClientClick = ""

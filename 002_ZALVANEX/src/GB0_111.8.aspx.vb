@@ -113,7 +113,7 @@ Partial Public Class GB0画111
     Protected Sub 登録ボタン_Click(sender As Object, e As EventArgs) Handles 登録ボタン.Click
         ' Nothing is saved unless Gamen_Check returns True.
         If Gamen_Check() = True Then
-            Data_Update()
+            If Data_Update() = False Then Exit Sub
             戻るボタン.OnClientClick = ""   '画面移動を可能にする
             JMsgBox("データ登録", "入力したデータを登録しました。")
             戻るボタン.Focus()              '戻るボタンにフォーカス設定

@@ -93,7 +93,7 @@ Partial Public Class GB0画81
         ' Data_Update runs only when Gamen_Check passes. The back button's OnClientClick is
         ' cleared only after a save.
         If Me.Gamen_Check = True Then
-            Call Data_Update()
+            If Data_Update() = False Then Exit Sub
             '戻る時の処理の追加
             戻るボタン.OnClientClick = ""
             JMsgBox("データ登録", "入力したデータを登録しました。")

@@ -107,7 +107,7 @@ Partial Public Class GB0画82
             Exit Sub
         End If
         'データ登録
-        Data_Update()
+        If Data_Update() = False Then Exit Sub
 
         戻るボタン.OnClientClick = ""
         JMsgBox("データ登録", "入力したデータを登録しました。")

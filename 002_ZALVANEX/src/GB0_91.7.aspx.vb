@@ -99,7 +99,7 @@ Partial Public Class GB0画91
     Protected Sub 登録ボタン_Click(sender As Object, e As EventArgs) Handles 登録ボタン.Click
         'データチェック
         If Gamen_Check() = True Then
-            Call Data_Update()
+            If Data_Update() = False Then Exit Sub
             戻るボタン.OnClientClick = ""
             Call JMsgBox("データ登録", "入力したデータを登録しました。")
             戻るボタン.Focus()

@@ -121,7 +121,7 @@ Partial Public Class GB0画92
         End If
 
         'データ更新処理
-        Data_Update()
+        If Data_Update() = False Then Exit Sub
 
         戻るボタン.OnClientClick = ""           'OnClientClick解除
 

@@ -105,7 +105,7 @@ Partial Public Class GC0画61
             Exit Sub
         End If
 
-        Call Data_Update()
+        If Data_Update() = False Then Exit Sub
 
         戻るボタン.OnClientClick = ""
         Call JMsgBox("データ登録", "入力したデータを登録しました。")

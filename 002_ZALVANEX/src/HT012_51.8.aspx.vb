@@ -261,7 +261,7 @@ Partial Public Class HT012画51
             '''''''''''''''''''''''''''''''''''''
             '更新処理（追加処理）
             '''''''''''''''''''''''''''''''''''''
-            Call Data_Update()
+            If Data_Update() = False Then Exit Sub
             '戻るボタンのOnClientClickをクリア
             戻るボタン.OnClientClick = ""
             'メニュー表示され登録ボタン空（背景色グレー）＞F2だとOnClientClickの"return confirm関数でキャンセルできない

@@ -201,7 +201,7 @@ Partial Public Class HT012画52
             Exit Sub
         End If
         '登録処理 
-        Data_Update()
+        If Data_Update() = False Then Exit Sub
 
         戻るボタン.OnClientClick = ""
         ' The alert runs when the returned page loads in the browser.

@@ -243,9 +243,9 @@ Partial Public Class HT012画53
         ' 入力画面をチェック
         If Gamen_Check() Then
 
-            ' Gamen_Check is the only gate. When it returns False the handler exits without
-            ' saving, and 戻るボタン keeps its OnClientClick, so a later back still deletes the rows.
-            Call Data_Update()
+            ' When Gamen_Check or Data_Update returns False the handler exits without
+            ' marking a save, and 戻るボタン keeps its OnClientClick, so a later back still deletes the rows.
+            If Data_Update() = False Then Exit Sub
 
             戻るボタン.OnClientClick = ""   '-- 戻り時注意メッセージを出させない
 

@@ -978,7 +978,7 @@ Partial Public Class HT01画8
         ' When the check fails, nothing is saved and Gamen_Check has already shown its alert.
         If Gamen_Check() Then
             '画面情報の更新
-            Call Data_Update()
+            If Data_Update() = False Then Exit Sub
             戻るボタン.OnClientClick = ""
             Call JMsgBox("データ登録", "入力したデータを登録しました。")
         End If

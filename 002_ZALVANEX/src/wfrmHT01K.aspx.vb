@@ -1012,7 +1012,7 @@ Public Class HT01画9
         ' are still shown.
         If Gamen_Check() = True Then
 
-            Call Data_Update()
+            If Data_Update() = False Then Exit Sub
 
             戻るボタン.OnClientClick = ""
             Call JMsgBox("データ登録", "入力したデータを登録しました。")
