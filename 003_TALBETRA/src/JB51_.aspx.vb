@@ -1036,10 +1036,8 @@ Public Class JB51画
     Protected Sub 登録ボタン_Click(sender As Object, e As EventArgs) Handles 登録ボタン.Click
 
         If Gamen_Check() Then
-            Call Data_Update()
+            If Data_Update() = False Then Exit Sub
             戻るボタン.OnClientClick = ""
-            ' JMsgBox always uses the key "Mess1". If Data_Update already registered its error
-            ' alert in this request, this alert is dropped and the error is the one shown.
             Call JMsgBox("データ登録", "入力したデータを登録しました。")
             戻るボタン.Focus()
         End If

@@ -224,12 +224,12 @@ Partial Public Class JB521画
 #End Region
 
     ''' <summary>
-    ''' Saving must succeed before OnClientClick is cleared. If Gamen_Check fails or Data_Update
-    ''' throws, the back button keeps its script and leaving is logged as a cancel.
+    ''' Saving must succeed before OnClientClick is cleared. If Gamen_Check or Data_Update
+    ''' fails, the back button keeps its script and leaving is logged as a cancel.
     ''' </summary>
     Protected Sub 登録ボタン_Click(sender As Object, e As EventArgs) Handles 登録ボタン.Click
         If Gamen_Check() = True Then
-            Data_Update()
+            If Data_Update() = False Then Exit Sub
             戻るボタン.OnClientClick = ""
             JMsgBox("データ登録", "入力したデータを登録しました。")
             戻るボタン.Focus()

@@ -229,7 +229,7 @@ Partial Public Class JB522画
         End If
         ''データ更新
 
-        Data_Update()
+        If Data_Update() = False Then Exit Sub
         戻るボタン.OnClientClick = ""
         ' JMsgBox removes quotes and line breaks from the second message before showing it.
         JMsgBox("データ登録", "入力したデータを登録しました。")

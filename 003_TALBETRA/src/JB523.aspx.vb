@@ -232,7 +232,7 @@ Partial Public Class JB523画
         ' Data_Update runs only when Gamen_Check returns True; the confirmation and focus change
         ' follow it.
         If Gamen_Check() Then
-            Data_Update()
+            If Data_Update() = False Then Exit Sub
             戻るボタン.OnClientClick = ""
             JMsgBox("データ登録", "入力したデータを登録しました。")
             戻るボタン.Focus()

@@ -225,7 +225,7 @@ Partial Public Class JB524画
             ' After the save, 戻るボタン.OnClientClick is cleared. The control keeps this value in view
             ' state across postbacks, and 戻るボタン_Click reads an empty value as "data was saved" to
             ' choose between the normal log and the cancel log.
-            Data_Update()
+            If Data_Update() = False Then Exit Sub
 
             戻るボタン.OnClientClick = ""
             Me.JMsgBox("データ登録", "入力したデータを登録しました。")

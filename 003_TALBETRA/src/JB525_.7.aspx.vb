@@ -190,7 +190,7 @@ Partial Public Class JB525画
         End If
 
         ' チェック処理ＯＫの場合
-        Data_Update()                            ' データ更新処理
+        If Data_Update() = False Then Exit Sub ' データ更新処理
         戻るボタン.OnClientClick = ""             ' 戻るボタンの requiredチェック無効
         ' The alert is registered as script and appears when the page reloads. It does not block
         ' the server code.

@@ -163,7 +163,7 @@ Partial Public Class JB526画
 #Region "  登録時のチェック  "
     Protected Sub 登録ボタン_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 登録ボタン.Click
         If Gamen_Check() Then
-            Data_Update()
+            If Data_Update() = False Then Exit Sub
             戻るボタン.OnClientClick = ""
             '登録表示
             JMsgBox("データ登録", "入力したデータを登録しました。")

@@ -677,7 +677,7 @@ Partial Public Class JB62画
             Exit Sub
         End If
 
-        Data_Update()
+        If Data_Update() = False Then Exit Sub
 
         戻るボタン.OnClientClick = ""
         Call JMsgBox("データ登録", "入力したデータを登録しました。")

@@ -993,7 +993,7 @@ Partial Public Class JBB0画
             Exit Sub
         End If
 
-        Call Data_Update()
+        If Data_Update() = False Then Exit Sub
         戻るボタン.OnClientClick = ""
 
         Call JMsgBox("データ登録", "入力したデータを登録しました。")

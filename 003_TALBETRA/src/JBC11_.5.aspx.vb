@@ -230,7 +230,7 @@ Partial Public Class JBC11画
     Protected Sub 登録ボタン_Click(sender As Object, e As EventArgs) Handles 登録ボタン.Click
         ' Nothing is written and no message is shown unless Gamen_Check returns True.
         If Gamen_Check() = True Then
-            Data_Update()
+            If Data_Update() = False Then Exit Sub
             戻るボタン.OnClientClick = ""
             ' JMsgBox registers under the fixed key "Mess1", so only one such alert can be queued
             ' per request.

@@ -948,7 +948,7 @@ Public Class JBC12画
 ''' <remarks></remarks>
     Protected Sub 登録ボタン_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 登録ボタン.Click
         If Gamen_Check() = True Then
-            Call Data_Update()
+            If Data_Update() = False Then Exit Sub
 
             '戻るボタン
             戻るボタン.OnClientClick = "" 'R6Jan

@@ -207,7 +207,7 @@ Partial Public Class JBC13画
             ' The back button's OnClientClick is cleared only after Data_Update returns.
             ' 戻るボタン_Click reads an empty OnClientClick as a completed save, and the property keeps
             ' that value across postbacks through ViewState.
-            Data_Update()
+            If Data_Update() = False Then Exit Sub
             戻るボタン.OnClientClick = "" 'キャンセルを解除
             JMsgBox("データ登録", "入力したデータを登録しました。")
             戻るボタン.Focus()

@@ -608,7 +608,7 @@ Public Class JBC2画
             Exit Sub
         End If
 
-        Call Data_Update()
+        If Data_Update() = False Then Exit Sub
 
         '戻るボタンの警告出力を行わないよう設定
         戻るボタン.OnClientClick = ""
