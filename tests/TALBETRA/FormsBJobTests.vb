@@ -173,4 +173,32 @@ Public Class FormsBJobTests
         Assert.Matches("id=""J0012MK""[^>]*>ERR<", w.Html)
     End Sub
 
+    ''' <summary>
+    ''' 附表（J07013F画）：登録すると DIV 2 の行も書く。そのあと他の人が登録した（DIV 1 の UPDCHK が変わった）ら、登録は断られ、DIV 2 以降の行も
+    ''' 書き換えない。テスト用の県（51）の市 151 を使う
+    ''' </summary>
+    <Fact>
+    Public Sub 附表_他の人が先に登録したら登録は断られ他の行も書き換えない()
+        TestDb.Exec("DELETE FROM 保険者マスタ WHERE TCD = 51")
+        TestDb.Exec("INSERT INTO 保険者マスタ (TCD, HCD, HNM) VALUES (51, 151, ?)", "テスト51市")
+        For Each t As String In {"実績有無表", "状況F", "KLSYSLOCK", "JISY08F11C", "JISY08F12C"}
+            TestDb.Exec("DELETE FROM " & t & " WHERE TCD = 51")
+        Next
+        Dim w As New WebForm
+        w.Get("/KLKYO/login.aspx")
+        w.Post("LOGIN", New Dictionary(Of String, String) From {
+            {"USERID", "user51"}, {"TCD", "51"}, {"HCD", "151"}, {"NENGETSU", "2025/03/01"}, {"NENDO", "2024/01/01"}})
+        w.Get("/TALBETRA/JMENU1.aspx")
+        w.Post(Nothing, New Dictionary(Of String, String) From {{"処理_G", "処理2"}, {"__EVENTTARGET", "処理2"}})
+        w.Post("様070130F")
+        Assert.Equal("/TALBETRA/J07013F画.aspx", Uri.UnescapeDataString(w.Url.AbsolutePath))
+        w.Post("登録ボタン", New Dictionary(Of String, String) From {{"J001102", "3"}})
+        Assert.Contains("入力したデータを登録しました", w.Html)
+        Assert.Equal(3D, CDec(TestDb.Value("SELECT J0011 FROM JISY08F11C WHERE TCD = 51 AND HCD = 151 AND DIV = 2")))
+        TestDb.Exec("UPDATE JISY08F11C SET UPDCHK = 'other', J0011 = 5 WHERE TCD = 51 AND HCD = 151 AND DIV IN (1, 2)")
+        w.Post("登録ボタン", New Dictionary(Of String, String) From {{"J001102", "9"}})
+        Assert.Contains("他のユーザが処理しました", w.Html)
+        Assert.Equal(5D, CDec(TestDb.Value("SELECT J0011 FROM JISY08F11C WHERE TCD = 51 AND HCD = 151 AND DIV = 2")))
+    End Sub
+
 End Class
