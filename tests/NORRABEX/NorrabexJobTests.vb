@@ -377,4 +377,33 @@ Public Class NorrabexJobTests
         Assert.NotEqual(1, CInt(TestDb.Value("SELECT COALESCE(MAX(画面F), 0) FROM 状況F WHERE TCD = 44 AND HCD = 441")))
     End Sub
 
+    ''' <summary>
+    ''' 別添２－２（１）：登録が断られた（他の利用者が先に登録した）ら登録済みの印を付けず、戻るは取り消しとして入力の行を消し、
+    ''' 状況F の画面F を進めない。テスト用の県（51）の組合 551 を使う
+    ''' </summary>
+    <Fact>
+    Public Sub 別添2の2の1_登録が断られたあとの戻るは取り消しになる()
+        TestDb.Exec("DELETE FROM 保険者マスタ WHERE TCD = 51")
+        TestDb.Exec("INSERT INTO 保険者マスタ (TCD, HCD, HNM) VALUES (51, 551, ?)", "テスト51組合")
+        For Each t As String In {"JISKT22", "JISKT222", "JISKT223", "JISKT224", "JISKT225", "状況F"}
+            TestDb.Exec("DELETE FROM " & t & " WHERE TCD = 51")
+        Next
+        Dim w As New WebForm
+        w.Get("/KLKYO/login.aspx")
+        w.Post("LOGIN", New Dictionary(Of String, String) From {
+            {"USERID", "user51"}, {"TCD", "51"}, {"HCD", "551"}, {"NENGETSU", "2024/04/01"}, {"NENDO", "2024/01/01"}})
+        w.Get("/NORRABEX/B2MENU61.aspx")
+        w.Post("別02021", Mode(2))
+        AtPage(w, "JT022画61")
+        Assert.Equal(1, CInt(TestDb.Value("SELECT COUNT(*) FROM JISKT22 WHERE TCD = 51 AND HCD = 551")))
+        TestDb.Exec("UPDATE JISKT22 SET UPDCHK = 'x' WHERE TCD = 51")
+        w.Post("登録ボタン", New Dictionary(Of String, String) From {{"J011", "5"}})
+        Assert.Contains("他のユーザが処理しました", w.Html)
+        Assert.DoesNotContain("入力したデータを登録しました", w.Html)
+        w.Post("戻るボタン")
+        Assert.EndsWith("/NORRABEX/B2MENU61.aspx", w.Url.AbsolutePath)
+        Assert.Equal(0, CInt(TestDb.Value("SELECT COUNT(*) FROM JISKT22 WHERE TCD = 51 AND HCD = 551")))
+        Assert.NotEqual(1, CInt(TestDb.Value("SELECT COALESCE(MAX(画面F), 0) FROM 状況F WHERE TCD = 51 AND HCD = 551")))
+    End Sub
+
 End Class
