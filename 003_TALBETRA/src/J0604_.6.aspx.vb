@@ -22,10 +22,10 @@ Partial Public Class J0604画
         Dim focusobj As TextBox = Nothing
         '
         J5251.Text = StrConv(J5251.Text, vbNarrow, 0)
-        ' StrConv with vbNarrow turns full-width digits and signs into half-width before IsNumeric
+        ' StrConv with vbNarrow turns full-width digits and signs into half-width before Decimal.TryParse
         ' sees them. A failing field is reset to 0, and focusobj records only the first failing
         ' field in the order checked here.
-        If Not IsDecimalText(J5251.Text) Then
+        If Not Decimal.TryParse(J5251.Text, Nothing) Then
             J5251.Text = CStr(0)
             If warnflg = False Then
                 warnflg = True
@@ -39,7 +39,7 @@ Partial Public Class J0604画
         End If
         '
         J5252.Text = StrConv(J5252.Text, vbNarrow, 0)
-        If Not IsDecimalText(J5252.Text) Then
+        If Not Decimal.TryParse(J5252.Text, Nothing) Then
             J5252.Text = CStr(0)
             If warnflg = False Then
                 warnflg = True
@@ -50,7 +50,7 @@ Partial Public Class J0604画
         End If
         '
         J5291.Text = StrConv(J5291.Text, vbNarrow, 0)
-        If Not IsDecimalText(J5291.Text) Then
+        If Not Decimal.TryParse(J5291.Text, Nothing) Then
             J5291.Text = CStr(0)
             If warnflg = False Then
                 warnflg = True
@@ -61,7 +61,7 @@ Partial Public Class J0604画
         End If
         '
         J5292.Text = StrConv(J5292.Text, vbNarrow, 0)
-        If Not IsDecimalText(J5292.Text) Then
+        If Not Decimal.TryParse(J5292.Text, Nothing) Then
             J5292.Text = CStr(0)
             If warnflg = False Then
                 warnflg = True
@@ -72,7 +72,7 @@ Partial Public Class J0604画
         End If
         '
         J5331.Text = StrConv(J5331.Text, vbNarrow, 0)
-        If Not IsDecimalText(J5331.Text) Then
+        If Not Decimal.TryParse(J5331.Text, Nothing) Then
             J5331.Text = CStr(0)
             If warnflg = False Then
                 warnflg = True
@@ -83,7 +83,7 @@ Partial Public Class J0604画
         End If
         '
         J5332.Text = StrConv(J5332.Text, vbNarrow, 0)
-        If Not IsDecimalText(J5332.Text) Then
+        If Not Decimal.TryParse(J5332.Text, Nothing) Then
             J5332.Text = CStr(0)
             If warnflg = False Then
                 warnflg = True
@@ -94,7 +94,7 @@ Partial Public Class J0604画
         End If
         '
         J5441.Text = StrConv(J5441.Text, vbNarrow, 0)
-        If Not IsDecimalText(J5441.Text) Then
+        If Not Decimal.TryParse(J5441.Text, Nothing) Then
             J5441.Text = CStr(0)
             If warnflg = False Then
                 warnflg = True
@@ -105,7 +105,7 @@ Partial Public Class J0604画
         End If
         '
         J5442.Text = StrConv(J5442.Text, vbNarrow, 0)
-        If Not IsDecimalText(J5442.Text) Then
+        If Not Decimal.TryParse(J5442.Text, Nothing) Then
             J5442.Text = CStr(0)
             If warnflg = False Then
                 warnflg = True
@@ -116,7 +116,7 @@ Partial Public Class J0604画
         End If
         '
         J5242.Text = StrConv(J5242.Text, vbNarrow, 0)
-        If Not IsDecimalText(J5242.Text) Then
+        If Not Decimal.TryParse(J5242.Text, Nothing) Then
             J5242.Text = CStr(0)
             If warnflg = False Then
                 warnflg = True
@@ -127,7 +127,7 @@ Partial Public Class J0604画
         End If
         '
         J5321.Text = StrConv(J5321.Text, vbNarrow, 0)
-        If Not IsDecimalText(J5321.Text) Then
+        If Not Decimal.TryParse(J5321.Text, Nothing) Then
             J5321.Text = CStr(0)
             If warnflg = False Then
                 warnflg = True
@@ -138,7 +138,7 @@ Partial Public Class J0604画
         End If
         '
         J5322.Text = StrConv(J5322.Text, vbNarrow, 0)
-        If Not IsDecimalText(J5322.Text) Then
+        If Not Decimal.TryParse(J5322.Text, Nothing) Then
             J5322.Text = CStr(0)
             If warnflg = False Then
                 warnflg = True
@@ -149,7 +149,7 @@ Partial Public Class J0604画
         End If
         '
         J5281.Text = StrConv(J5281.Text, vbNarrow, 0)
-        If Not IsDecimalText(J5281.Text) Then
+        If Not Decimal.TryParse(J5281.Text, Nothing) Then
             J5281.Text = CStr(0)
             If warnflg = False Then
                 warnflg = True
@@ -160,7 +160,7 @@ Partial Public Class J0604画
         End If
         '
         J5282.Text = StrConv(J5282.Text, vbNarrow, 0)
-        If Not IsDecimalText(J5282.Text) Then
+        If Not Decimal.TryParse(J5282.Text, Nothing) Then
             J5282.Text = CStr(0)
             If warnflg = False Then
                 warnflg = True
@@ -171,7 +171,7 @@ Partial Public Class J0604画
         End If
         '
         J5391.Text = StrConv(J5391.Text, vbNarrow, 0)
-        If Not IsDecimalText(J5391.Text) Then
+        If Not Decimal.TryParse(J5391.Text, Nothing) Then
             J5391.Text = CStr(0)
             If warnflg = False Then
                 warnflg = True
@@ -182,7 +182,7 @@ Partial Public Class J0604画
         End If
         '
         J5392.Text = StrConv(J5392.Text, vbNarrow, 0)
-        If Not IsDecimalText(J5392.Text) Then
+        If Not Decimal.TryParse(J5392.Text, Nothing) Then
             J5392.Text = CStr(0)
             If warnflg = False Then
                 warnflg = True
@@ -193,7 +193,7 @@ Partial Public Class J0604画
         End If
         '
         J5421.Text = StrConv(J5421.Text, vbNarrow, 0)
-        If Not IsDecimalText(J5421.Text) Then
+        If Not Decimal.TryParse(J5421.Text, Nothing) Then
             J5421.Text = CStr(0)
             If warnflg = False Then
                 warnflg = True
@@ -204,7 +204,7 @@ Partial Public Class J0604画
         End If
         '
         J5422.Text = StrConv(J5422.Text, vbNarrow, 0)
-        If Not IsDecimalText(J5422.Text) Then
+        If Not Decimal.TryParse(J5422.Text, Nothing) Then
             J5422.Text = CStr(0)
             If warnflg = False Then
                 warnflg = True
@@ -215,7 +215,7 @@ Partial Public Class J0604画
         End If
         '
         J5521.Text = StrConv(J5521.Text, vbNarrow, 0)
-        If Not IsDecimalText(J5521.Text) Then
+        If Not Decimal.TryParse(J5521.Text, Nothing) Then
             J5521.Text = CStr(0)
             If warnflg = False Then
                 warnflg = True
@@ -226,7 +226,7 @@ Partial Public Class J0604画
         End If
         '
         J5431.Text = StrConv(J5431.Text, vbNarrow, 0)
-        If Not IsDecimalText(J5431.Text) Then
+        If Not Decimal.TryParse(J5431.Text, Nothing) Then
             J5431.Text = CStr(0)
             If warnflg = False Then
                 warnflg = True
@@ -237,7 +237,7 @@ Partial Public Class J0604画
         End If
         '
         J5432.Text = StrConv(J5432.Text, vbNarrow, 0)
-        If Not IsDecimalText(J5432.Text) Then
+        If Not Decimal.TryParse(J5432.Text, Nothing) Then
             J5432.Text = CStr(0)
             If warnflg = False Then
                 warnflg = True
@@ -248,7 +248,7 @@ Partial Public Class J0604画
         End If
         '
         J5531.Text = StrConv(J5531.Text, vbNarrow, 0)
-        If Not IsDecimalText(J5531.Text) Then
+        If Not Decimal.TryParse(J5531.Text, Nothing) Then
             J5531.Text = CStr(0)
             If warnflg = False Then
                 warnflg = True
@@ -259,7 +259,7 @@ Partial Public Class J0604画
         End If
         '
         J5532.Text = StrConv(J5532.Text, vbNarrow, 0)
-        If Not IsDecimalText(J5532.Text) Then
+        If Not Decimal.TryParse(J5532.Text, Nothing) Then
             J5532.Text = CStr(0)
             If warnflg = False Then
                 warnflg = True
@@ -270,7 +270,7 @@ Partial Public Class J0604画
         End If
         '
         J5533.Text = StrConv(J5533.Text, vbNarrow, 0)
-        If Not IsDecimalText(J5533.Text) Then
+        If Not Decimal.TryParse(J5533.Text, Nothing) Then
             J5533.Text = CStr(0)
             If warnflg = False Then
                 warnflg = True
@@ -283,7 +283,7 @@ Partial Public Class J0604画
         End If
         '
         J5561.Text = StrConv(J5561.Text, vbNarrow, 0)
-        If Not IsDecimalText(J5561.Text) Then
+        If Not Decimal.TryParse(J5561.Text, Nothing) Then
             J5561.Text = CStr(0)
             If warnflg = False Then
                 warnflg = True
@@ -305,11 +305,6 @@ Partial Public Class J0604画
 
         Return rtn
 
-    End Function
-
-    Private Function IsDecimalText(pText As String) As Boolean
-        Dim wk As Decimal
-        Return IsNumeric(pText) AndAlso Decimal.TryParse(pText, wk)
     End Function
 
     ''' <summary>

@@ -25,8 +25,8 @@ Partial Public Class J070112画
         ' Narrowing must happen before the test and the parse. Decimal.Parse reads only half-width
         ' digits, so full-width input like "１２３" has to become "123" first. The half-width form is
         ' also what gets stored back in the box.
-        If Not IsDecimalText(J0011.Text) Then
-            ' An empty box also fails IsNumeric, so it is reset to "0" and counts as an error.
+        If Not Decimal.TryParse(J0011.Text, Nothing) Then
+            ' An empty box also fails Decimal.TryParse, so it is reset to "0" and counts as an error.
             ' Assigning the Integer 0 relies on implicit conversion to the string "0".
             J0011.Text = 0
             ' Only the first failure is recorded. Later bad boxes are still reset to "0" but do
@@ -48,7 +48,7 @@ Partial Public Class J070112画
         J0012.Text = StrConv(J0012.Text, vbNarrow)
         ' This block and each one after it repeat the same steps. The order of the blocks decides
         ' which box receives focus when several fail, so moving a block changes that target.
-        If Not IsDecimalText(J0012.Text) Then
+        If Not Decimal.TryParse(J0012.Text, Nothing) Then
             J0012.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -60,7 +60,7 @@ Partial Public Class J070112画
 
         '数字以外のチェックかつフォーマット
         J0015.Text = StrConv(J0015.Text, vbNarrow)
-        If Not IsDecimalText(J0015.Text) Then
+        If Not Decimal.TryParse(J0015.Text, Nothing) Then
             J0015.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -72,7 +72,7 @@ Partial Public Class J070112画
 
         '数字以外のチェックかつフォーマット
         J0016.Text = StrConv(J0016.Text, vbNarrow)
-        If Not IsDecimalText(J0016.Text) Then
+        If Not Decimal.TryParse(J0016.Text, Nothing) Then
             J0016.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -84,7 +84,7 @@ Partial Public Class J070112画
 
         '数字以外のチェックかつフォーマット
         J0017.Text = StrConv(J0017.Text, vbNarrow)
-        If Not IsDecimalText(J0017.Text) Then
+        If Not Decimal.TryParse(J0017.Text, Nothing) Then
             J0017.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -96,7 +96,7 @@ Partial Public Class J070112画
 
         '数字以外のチェックかつフォーマット
         J0031.Text = StrConv(J0031.Text, vbNarrow)
-        If Not IsDecimalText(J0031.Text) Then
+        If Not Decimal.TryParse(J0031.Text, Nothing) Then
             J0031.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -108,7 +108,7 @@ Partial Public Class J070112画
 
         '数字以外のチェックかつフォーマット
         J0032.Text = StrConv(J0032.Text, vbNarrow)
-        If Not IsDecimalText(J0032.Text) Then
+        If Not Decimal.TryParse(J0032.Text, Nothing) Then
             J0032.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -120,7 +120,7 @@ Partial Public Class J070112画
 
         '数字以外のチェックかつフォーマット
         J0035.Text = StrConv(J0035.Text, vbNarrow)
-        If Not IsDecimalText(J0035.Text) Then
+        If Not Decimal.TryParse(J0035.Text, Nothing) Then
             J0035.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -132,7 +132,7 @@ Partial Public Class J070112画
 
         '数字以外のチェックかつフォーマット
         J0036.Text = StrConv(J0036.Text, vbNarrow)
-        If Not IsDecimalText(J0036.Text) Then
+        If Not Decimal.TryParse(J0036.Text, Nothing) Then
             J0036.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -144,7 +144,7 @@ Partial Public Class J070112画
 
         '数字以外のチェックかつフォーマット
         J0037.Text = StrConv(J0037.Text, vbNarrow)
-        If Not IsDecimalText(J0037.Text) Then
+        If Not Decimal.TryParse(J0037.Text, Nothing) Then
             J0037.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -156,7 +156,7 @@ Partial Public Class J070112画
 
         '数字以外のチェックかつフォーマット
         J0051.Text = StrConv(J0051.Text, vbNarrow)
-        If Not IsDecimalText(J0051.Text) Then
+        If Not Decimal.TryParse(J0051.Text, Nothing) Then
             J0051.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -168,7 +168,7 @@ Partial Public Class J070112画
 
         '数字以外のチェックかつフォーマット
         J0052.Text = StrConv(J0052.Text, vbNarrow)
-        If Not IsDecimalText(J0052.Text) Then
+        If Not Decimal.TryParse(J0052.Text, Nothing) Then
             J0052.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -180,7 +180,7 @@ Partial Public Class J070112画
 
         '数字以外のチェックかつフォーマット
         J0055.Text = StrConv(J0055.Text, vbNarrow)
-        If Not IsDecimalText(J0055.Text) Then
+        If Not Decimal.TryParse(J0055.Text, Nothing) Then
             J0055.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -192,7 +192,7 @@ Partial Public Class J070112画
 
         '数字以外のチェックかつフォーマット
         J0056.Text = StrConv(J0056.Text, vbNarrow)
-        If Not IsDecimalText(J0056.Text) Then
+        If Not Decimal.TryParse(J0056.Text, Nothing) Then
             J0056.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -204,7 +204,7 @@ Partial Public Class J070112画
 
         '数字以外のチェックかつフォーマット
         J0057.Text = StrConv(J0057.Text, vbNarrow)
-        If Not IsDecimalText(J0057.Text) Then
+        If Not Decimal.TryParse(J0057.Text, Nothing) Then
             J0057.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -216,7 +216,7 @@ Partial Public Class J070112画
 
         '数字以外のチェックかつフォーマット
         J0071.Text = StrConv(J0071.Text, vbNarrow)
-        If Not IsDecimalText(J0071.Text) Then
+        If Not Decimal.TryParse(J0071.Text, Nothing) Then
             J0071.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -228,7 +228,7 @@ Partial Public Class J070112画
 
         '数字以外のチェックかつフォーマット
         J0072.Text = StrConv(J0072.Text, vbNarrow)
-        If Not IsDecimalText(J0072.Text) Then
+        If Not Decimal.TryParse(J0072.Text, Nothing) Then
             J0072.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -240,7 +240,7 @@ Partial Public Class J070112画
 
         '数字以外のチェックかつフォーマット
         J0075.Text = StrConv(J0075.Text, vbNarrow)
-        If Not IsDecimalText(J0075.Text) Then
+        If Not Decimal.TryParse(J0075.Text, Nothing) Then
             J0075.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -252,7 +252,7 @@ Partial Public Class J070112画
 
         '数字以外のチェックかつフォーマット
         J0076.Text = StrConv(J0076.Text, vbNarrow)
-        If Not IsDecimalText(J0076.Text) Then
+        If Not Decimal.TryParse(J0076.Text, Nothing) Then
             J0076.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -264,7 +264,7 @@ Partial Public Class J070112画
 
         '数字以外のチェックかつフォーマット
         J0091.Text = StrConv(J0091.Text, vbNarrow)
-        If Not IsDecimalText(J0091.Text) Then
+        If Not Decimal.TryParse(J0091.Text, Nothing) Then
             J0091.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -276,7 +276,7 @@ Partial Public Class J070112画
 
         '数字以外のチェックかつフォーマット
         J0092.Text = StrConv(J0092.Text, vbNarrow)
-        If Not IsDecimalText(J0092.Text) Then
+        If Not Decimal.TryParse(J0092.Text, Nothing) Then
             J0092.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -288,7 +288,7 @@ Partial Public Class J070112画
 
         '数字以外のチェックかつフォーマット
         J0095.Text = StrConv(J0095.Text, vbNarrow)
-        If Not IsDecimalText(J0095.Text) Then
+        If Not Decimal.TryParse(J0095.Text, Nothing) Then
             J0095.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -300,7 +300,7 @@ Partial Public Class J070112画
 
         '数字以外のチェックかつフォーマット
         J0096.Text = StrConv(J0096.Text, vbNarrow)
-        If Not IsDecimalText(J0096.Text) Then
+        If Not Decimal.TryParse(J0096.Text, Nothing) Then
             J0096.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -312,7 +312,7 @@ Partial Public Class J070112画
 
         '数字以外のチェックかつフォーマット
         J0111.Text = StrConv(J0111.Text, vbNarrow)
-        If Not IsDecimalText(J0111.Text) Then
+        If Not Decimal.TryParse(J0111.Text, Nothing) Then
             J0111.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -324,7 +324,7 @@ Partial Public Class J070112画
 
         '数字以外のチェックかつフォーマット
         J0112.Text = StrConv(J0112.Text, vbNarrow)
-        If Not IsDecimalText(J0112.Text) Then
+        If Not Decimal.TryParse(J0112.Text, Nothing) Then
             J0112.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -336,7 +336,7 @@ Partial Public Class J070112画
 
         '数字以外のチェックかつフォーマット
         J0115.Text = StrConv(J0115.Text, vbNarrow)
-        If Not IsDecimalText(J0115.Text) Then
+        If Not Decimal.TryParse(J0115.Text, Nothing) Then
             J0115.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -348,7 +348,7 @@ Partial Public Class J070112画
 
         '数字以外のチェックかつフォーマット
         J0116.Text = StrConv(J0116.Text, vbNarrow)
-        If Not IsDecimalText(J0116.Text) Then
+        If Not Decimal.TryParse(J0116.Text, Nothing) Then
             J0116.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -360,7 +360,7 @@ Partial Public Class J070112画
 
         '数字以外のチェックかつフォーマット
         J0131.Text = StrConv(J0131.Text, vbNarrow)
-        If Not IsDecimalText(J0131.Text) Then
+        If Not Decimal.TryParse(J0131.Text, Nothing) Then
             J0131.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -372,7 +372,7 @@ Partial Public Class J070112画
 
         '数字以外のチェックかつフォーマット
         J0132.Text = StrConv(J0132.Text, vbNarrow)
-        If Not IsDecimalText(J0132.Text) Then
+        If Not Decimal.TryParse(J0132.Text, Nothing) Then
             J0132.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -384,7 +384,7 @@ Partial Public Class J070112画
 
         '数字以外のチェックかつフォーマット
         J0135.Text = StrConv(J0135.Text, vbNarrow)
-        If Not IsDecimalText(J0135.Text) Then
+        If Not Decimal.TryParse(J0135.Text, Nothing) Then
             J0135.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -396,7 +396,7 @@ Partial Public Class J070112画
 
         '数字以外のチェックかつフォーマット
         J0136.Text = StrConv(J0136.Text, vbNarrow)
-        If Not IsDecimalText(J0136.Text) Then
+        If Not Decimal.TryParse(J0136.Text, Nothing) Then
             J0136.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -408,7 +408,7 @@ Partial Public Class J070112画
 
         '数字以外のチェックかつフォーマット
         J0137.Text = StrConv(J0137.Text, vbNarrow)
-        If Not IsDecimalText(J0137.Text) Then
+        If Not Decimal.TryParse(J0137.Text, Nothing) Then
             J0137.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -420,7 +420,7 @@ Partial Public Class J070112画
 
         '数字以外のチェックかつフォーマット
         J0141.Text = StrConv(J0141.Text, vbNarrow)
-        If Not IsDecimalText(J0141.Text) Then
+        If Not Decimal.TryParse(J0141.Text, Nothing) Then
             J0141.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -432,7 +432,7 @@ Partial Public Class J070112画
 
         '数字以外のチェックかつフォーマット
         J0142.Text = StrConv(J0142.Text, vbNarrow)
-        If Not IsDecimalText(J0142.Text) Then
+        If Not Decimal.TryParse(J0142.Text, Nothing) Then
             J0142.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -444,7 +444,7 @@ Partial Public Class J070112画
 
         '数字以外のチェックかつフォーマット
         J0145.Text = StrConv(J0145.Text, vbNarrow)
-        If Not IsDecimalText(J0145.Text) Then
+        If Not Decimal.TryParse(J0145.Text, Nothing) Then
             J0145.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -456,7 +456,7 @@ Partial Public Class J070112画
 
         '数字以外のチェックかつフォーマット
         J0146.Text = StrConv(J0146.Text, vbNarrow)
-        If Not IsDecimalText(J0146.Text) Then
+        If Not Decimal.TryParse(J0146.Text, Nothing) Then
             J0146.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -468,7 +468,7 @@ Partial Public Class J070112画
 
         '数字以外のチェックかつフォーマット
         J0147.Text = StrConv(J0147.Text, vbNarrow)
-        If Not IsDecimalText(J0147.Text) Then
+        If Not Decimal.TryParse(J0147.Text, Nothing) Then
             J0147.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -480,7 +480,7 @@ Partial Public Class J070112画
 
         '数字以外のチェックかつフォーマット
         J0161.Text = StrConv(J0161.Text, vbNarrow)
-        If Not IsDecimalText(J0161.Text) Then
+        If Not Decimal.TryParse(J0161.Text, Nothing) Then
             J0161.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -492,7 +492,7 @@ Partial Public Class J070112画
 
         '数字以外のチェックかつフォーマット
         J0162.Text = StrConv(J0162.Text, vbNarrow)
-        If Not IsDecimalText(J0162.Text) Then
+        If Not Decimal.TryParse(J0162.Text, Nothing) Then
             J0162.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -504,7 +504,7 @@ Partial Public Class J070112画
 
         '数字以外のチェックかつフォーマット
         J0165.Text = StrConv(J0165.Text, vbNarrow)
-        If Not IsDecimalText(J0165.Text) Then
+        If Not Decimal.TryParse(J0165.Text, Nothing) Then
             J0165.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -516,7 +516,7 @@ Partial Public Class J070112画
 
         '数字以外のチェックかつフォーマット
         J0166.Text = StrConv(J0166.Text, vbNarrow)
-        If Not IsDecimalText(J0166.Text) Then
+        If Not Decimal.TryParse(J0166.Text, Nothing) Then
             J0166.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -528,7 +528,7 @@ Partial Public Class J070112画
 
         '数字以外のチェックかつフォーマット
         J0167.Text = StrConv(J0167.Text, vbNarrow)
-        If Not IsDecimalText(J0167.Text) Then
+        If Not Decimal.TryParse(J0167.Text, Nothing) Then
             J0167.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -540,7 +540,7 @@ Partial Public Class J070112画
 
         '数字以外のチェックかつフォーマット
         J0171.Text = StrConv(J0171.Text, vbNarrow)
-        If Not IsDecimalText(J0171.Text) Then
+        If Not Decimal.TryParse(J0171.Text, Nothing) Then
             J0171.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -552,7 +552,7 @@ Partial Public Class J070112画
 
         '数字以外のチェックかつフォーマット
         J0172.Text = StrConv(J0172.Text, vbNarrow)
-        If Not IsDecimalText(J0172.Text) Then
+        If Not Decimal.TryParse(J0172.Text, Nothing) Then
             J0172.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -564,7 +564,7 @@ Partial Public Class J070112画
 
         '数字以外のチェックかつフォーマット
         J0175.Text = StrConv(J0175.Text, vbNarrow)
-        If Not IsDecimalText(J0175.Text) Then
+        If Not Decimal.TryParse(J0175.Text, Nothing) Then
             J0175.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -576,7 +576,7 @@ Partial Public Class J070112画
 
         '数字以外のチェックかつフォーマット
         J0176.Text = StrConv(J0176.Text, vbNarrow)
-        If Not IsDecimalText(J0176.Text) Then
+        If Not Decimal.TryParse(J0176.Text, Nothing) Then
             J0176.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -588,7 +588,7 @@ Partial Public Class J070112画
 
         '数字以外のチェックかつフォーマット
         J0177.Text = StrConv(J0177.Text, vbNarrow)
-        If Not IsDecimalText(J0177.Text) Then
+        If Not Decimal.TryParse(J0177.Text, Nothing) Then
             J0177.Text = 0
             If ErrFlg = False Then
                 ErrFlg = True
@@ -609,10 +609,5 @@ Partial Public Class J070112画
 
         ' Reached only when no box failed, with every box now holding formatted text.
         Gamen_Check = True
-    End Function
-
-    Private Function IsDecimalText(ByVal s As String) As Boolean
-        Dim d As Decimal
-        Return IsNumeric(s) AndAlso Decimal.TryParse(s, d)
     End Function
 End Class

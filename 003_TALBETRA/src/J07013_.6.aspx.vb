@@ -21,9 +21,9 @@ Partial Public Class J07013画
         '数値チェック------------------------------
         J0011.Text = StrConv(J0011.Text, VbStrConv.Narrow)
         ' The text was narrowed just before this test, so Decimal.Parse below sees half-width
-        ' characters. An empty field fails IsNumeric, so a blank amount counts as an error and is
+        ' characters. An empty field fails Decimal.TryParse, so a blank amount counts as an error and is
         ' reset to 0.
-        If Not IsDecimalText(J0011.Text) Then
+        If Not Decimal.TryParse(J0011.Text, Nothing) Then
             ' The integer 0 is converted implicitly to the text "0". The user's entry is replaced
             ' rather than kept, and "0" passes the next check.
             J0011.Text = 0
@@ -46,7 +46,7 @@ Partial Public Class J07013画
         ' Same rule as the block above. The order of these blocks decides which bad field receives
         ' focus.
         J0012.Text = StrConv(J0012.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0012.Text) Then
+        If Not Decimal.TryParse(J0012.Text, Nothing) Then
             J0012.Text = 0
             If Flg = False Then
                 Flg = True
@@ -57,7 +57,7 @@ Partial Public Class J07013画
         End If
 
         J0015.Text = StrConv(J0015.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0015.Text) Then
+        If Not Decimal.TryParse(J0015.Text, Nothing) Then
             J0015.Text = 0
             If Flg = False Then
                 Flg = True
@@ -68,7 +68,7 @@ Partial Public Class J07013画
         End If
 
         J0016.Text = StrConv(J0016.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0016.Text) Then
+        If Not Decimal.TryParse(J0016.Text, Nothing) Then
             J0016.Text = 0
             If Flg = False Then
                 Flg = True
@@ -79,7 +79,7 @@ Partial Public Class J07013画
         End If
 
         J0017.Text = StrConv(J0017.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0017.Text) Then
+        If Not Decimal.TryParse(J0017.Text, Nothing) Then
             J0017.Text = 0
             If Flg = False Then
                 Flg = True
@@ -90,7 +90,7 @@ Partial Public Class J07013画
         End If
 
         J0031.Text = StrConv(J0031.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0031.Text) Then
+        If Not Decimal.TryParse(J0031.Text, Nothing) Then
             J0031.Text = 0
             If Flg = False Then
                 Flg = True
@@ -101,7 +101,7 @@ Partial Public Class J07013画
         End If
 
         J0032.Text = StrConv(J0032.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0032.Text) Then
+        If Not Decimal.TryParse(J0032.Text, Nothing) Then
             J0032.Text = 0
             If Flg = False Then
                 Flg = True
@@ -112,7 +112,7 @@ Partial Public Class J07013画
         End If
 
         J0035.Text = StrConv(J0035.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0035.Text) Then
+        If Not Decimal.TryParse(J0035.Text, Nothing) Then
             J0035.Text = 0
             If Flg = False Then
                 Flg = True
@@ -123,7 +123,7 @@ Partial Public Class J07013画
         End If
 
         J0036.Text = StrConv(J0036.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0036.Text) Then
+        If Not Decimal.TryParse(J0036.Text, Nothing) Then
             J0036.Text = 0
             If Flg = False Then
                 Flg = True
@@ -134,7 +134,7 @@ Partial Public Class J07013画
         End If
 
         J0037.Text = StrConv(J0037.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0037.Text) Then
+        If Not Decimal.TryParse(J0037.Text, Nothing) Then
             J0037.Text = 0
             If Flg = False Then
                 Flg = True
@@ -145,7 +145,7 @@ Partial Public Class J07013画
         End If
 
         J0051.Text = StrConv(J0051.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0051.Text) Then
+        If Not Decimal.TryParse(J0051.Text, Nothing) Then
             J0051.Text = 0
             If Flg = False Then
                 Flg = True
@@ -156,7 +156,7 @@ Partial Public Class J07013画
         End If
 
         J0052.Text = StrConv(J0052.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0052.Text) Then
+        If Not Decimal.TryParse(J0052.Text, Nothing) Then
             J0052.Text = 0
             If Flg = False Then
                 Flg = True
@@ -167,7 +167,7 @@ Partial Public Class J07013画
         End If
 
         J0055.Text = StrConv(J0055.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0055.Text) Then
+        If Not Decimal.TryParse(J0055.Text, Nothing) Then
             J0055.Text = 0
             If Flg = False Then
                 Flg = True
@@ -178,7 +178,7 @@ Partial Public Class J07013画
         End If
 
         J0056.Text = StrConv(J0056.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0056.Text) Then
+        If Not Decimal.TryParse(J0056.Text, Nothing) Then
             J0056.Text = 0
             If Flg = False Then
                 Flg = True
@@ -189,7 +189,7 @@ Partial Public Class J07013画
         End If
 
         J0057.Text = StrConv(J0057.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0057.Text) Then
+        If Not Decimal.TryParse(J0057.Text, Nothing) Then
             J0057.Text = 0
             If Flg = False Then
                 Flg = True
@@ -200,7 +200,7 @@ Partial Public Class J07013画
         End If
 
         J0071.Text = StrConv(J0071.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0071.Text) Then
+        If Not Decimal.TryParse(J0071.Text, Nothing) Then
             J0071.Text = 0
             If Flg = False Then
                 Flg = True
@@ -211,7 +211,7 @@ Partial Public Class J07013画
         End If
 
         J0072.Text = StrConv(J0072.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0072.Text) Then
+        If Not Decimal.TryParse(J0072.Text, Nothing) Then
             J0072.Text = 0
             If Flg = False Then
                 Flg = True
@@ -222,7 +222,7 @@ Partial Public Class J07013画
         End If
 
         J0075.Text = StrConv(J0075.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0075.Text) Then
+        If Not Decimal.TryParse(J0075.Text, Nothing) Then
             J0075.Text = 0
             If Flg = False Then
                 Flg = True
@@ -233,7 +233,7 @@ Partial Public Class J07013画
         End If
 
         J0076.Text = StrConv(J0076.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0076.Text) Then
+        If Not Decimal.TryParse(J0076.Text, Nothing) Then
             J0076.Text = 0
             If Flg = False Then
                 Flg = True
@@ -244,7 +244,7 @@ Partial Public Class J07013画
         End If
 
         J0091.Text = StrConv(J0091.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0091.Text) Then
+        If Not Decimal.TryParse(J0091.Text, Nothing) Then
             J0091.Text = 0
             If Flg = False Then
                 Flg = True
@@ -255,7 +255,7 @@ Partial Public Class J07013画
         End If
 
         J0092.Text = StrConv(J0092.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0092.Text) Then
+        If Not Decimal.TryParse(J0092.Text, Nothing) Then
             J0092.Text = 0
             If Flg = False Then
                 Flg = True
@@ -266,7 +266,7 @@ Partial Public Class J07013画
         End If
 
         J0095.Text = StrConv(J0095.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0095.Text) Then
+        If Not Decimal.TryParse(J0095.Text, Nothing) Then
             J0095.Text = 0
             If Flg = False Then
                 Flg = True
@@ -277,7 +277,7 @@ Partial Public Class J07013画
         End If
 
         J0096.Text = StrConv(J0096.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0096.Text) Then
+        If Not Decimal.TryParse(J0096.Text, Nothing) Then
             J0096.Text = 0
             If Flg = False Then
                 Flg = True
@@ -288,7 +288,7 @@ Partial Public Class J07013画
         End If
 
         J0111.Text = StrConv(J0111.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0111.Text) Then
+        If Not Decimal.TryParse(J0111.Text, Nothing) Then
             J0111.Text = 0
             If Flg = False Then
                 Flg = True
@@ -299,7 +299,7 @@ Partial Public Class J07013画
         End If
 
         J0112.Text = StrConv(J0112.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0112.Text) Then
+        If Not Decimal.TryParse(J0112.Text, Nothing) Then
             J0112.Text = 0
             If Flg = False Then
                 Flg = True
@@ -310,7 +310,7 @@ Partial Public Class J07013画
         End If
 
         J0115.Text = StrConv(J0115.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0115.Text) Then
+        If Not Decimal.TryParse(J0115.Text, Nothing) Then
             J0115.Text = 0
             If Flg = False Then
                 Flg = True
@@ -321,7 +321,7 @@ Partial Public Class J07013画
         End If
 
         J0116.Text = StrConv(J0116.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0116.Text) Then
+        If Not Decimal.TryParse(J0116.Text, Nothing) Then
             J0116.Text = 0
             If Flg = False Then
                 Flg = True
@@ -332,7 +332,7 @@ Partial Public Class J07013画
         End If
 
         J0131.Text = StrConv(J0131.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0131.Text) Then
+        If Not Decimal.TryParse(J0131.Text, Nothing) Then
             J0131.Text = 0
             If Flg = False Then
                 Flg = True
@@ -343,7 +343,7 @@ Partial Public Class J07013画
         End If
 
         J0132.Text = StrConv(J0132.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0132.Text) Then
+        If Not Decimal.TryParse(J0132.Text, Nothing) Then
             J0132.Text = 0
             If Flg = False Then
                 Flg = True
@@ -354,7 +354,7 @@ Partial Public Class J07013画
         End If
 
         J0135.Text = StrConv(J0135.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0135.Text) Then
+        If Not Decimal.TryParse(J0135.Text, Nothing) Then
             J0135.Text = 0
             If Flg = False Then
                 Flg = True
@@ -365,7 +365,7 @@ Partial Public Class J07013画
         End If
 
         J0136.Text = StrConv(J0136.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0136.Text) Then
+        If Not Decimal.TryParse(J0136.Text, Nothing) Then
             J0136.Text = 0
             If Flg = False Then
                 Flg = True
@@ -376,7 +376,7 @@ Partial Public Class J07013画
         End If
 
         J0137.Text = StrConv(J0137.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0137.Text) Then
+        If Not Decimal.TryParse(J0137.Text, Nothing) Then
             J0137.Text = 0
             If Flg = False Then
                 Flg = True
@@ -387,7 +387,7 @@ Partial Public Class J07013画
         End If
 
         J0141.Text = StrConv(J0141.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0141.Text) Then
+        If Not Decimal.TryParse(J0141.Text, Nothing) Then
             J0141.Text = 0
             If Flg = False Then
                 Flg = True
@@ -398,7 +398,7 @@ Partial Public Class J07013画
         End If
 
         J0142.Text = StrConv(J0142.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0142.Text) Then
+        If Not Decimal.TryParse(J0142.Text, Nothing) Then
             J0142.Text = 0
             If Flg = False Then
                 Flg = True
@@ -409,7 +409,7 @@ Partial Public Class J07013画
         End If
 
         J0145.Text = StrConv(J0145.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0145.Text) Then
+        If Not Decimal.TryParse(J0145.Text, Nothing) Then
             J0145.Text = 0
             If Flg = False Then
                 Flg = True
@@ -420,7 +420,7 @@ Partial Public Class J07013画
         End If
 
         J0146.Text = StrConv(J0146.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0146.Text) Then
+        If Not Decimal.TryParse(J0146.Text, Nothing) Then
             J0146.Text = 0
             If Flg = False Then
                 Flg = True
@@ -431,7 +431,7 @@ Partial Public Class J07013画
         End If
 
         J0147.Text = StrConv(J0147.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0147.Text) Then
+        If Not Decimal.TryParse(J0147.Text, Nothing) Then
             J0147.Text = 0
             If Flg = False Then
                 Flg = True
@@ -442,7 +442,7 @@ Partial Public Class J07013画
         End If
 
         J0161.Text = StrConv(J0161.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0161.Text) Then
+        If Not Decimal.TryParse(J0161.Text, Nothing) Then
             J0161.Text = 0
             If Flg = False Then
                 Flg = True
@@ -453,7 +453,7 @@ Partial Public Class J07013画
         End If
 
         J0162.Text = StrConv(J0162.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0162.Text) Then
+        If Not Decimal.TryParse(J0162.Text, Nothing) Then
             J0162.Text = 0
             If Flg = False Then
                 Flg = True
@@ -464,7 +464,7 @@ Partial Public Class J07013画
         End If
 
         J0165.Text = StrConv(J0165.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0165.Text) Then
+        If Not Decimal.TryParse(J0165.Text, Nothing) Then
             J0165.Text = 0
             If Flg = False Then
                 Flg = True
@@ -475,7 +475,7 @@ Partial Public Class J07013画
         End If
 
         J0166.Text = StrConv(J0166.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0166.Text) Then
+        If Not Decimal.TryParse(J0166.Text, Nothing) Then
             J0166.Text = 0
             If Flg = False Then
                 Flg = True
@@ -486,7 +486,7 @@ Partial Public Class J07013画
         End If
 
         J0167.Text = StrConv(J0167.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0167.Text) Then
+        If Not Decimal.TryParse(J0167.Text, Nothing) Then
             J0167.Text = 0
             If Flg = False Then
                 Flg = True
@@ -497,7 +497,7 @@ Partial Public Class J07013画
         End If
 
         J0171.Text = StrConv(J0171.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0171.Text) Then
+        If Not Decimal.TryParse(J0171.Text, Nothing) Then
             J0171.Text = 0
             If Flg = False Then
                 Flg = True
@@ -508,7 +508,7 @@ Partial Public Class J07013画
         End If
 
         J0172.Text = StrConv(J0172.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0172.Text) Then
+        If Not Decimal.TryParse(J0172.Text, Nothing) Then
             J0172.Text = 0
             If Flg = False Then
                 Flg = True
@@ -519,7 +519,7 @@ Partial Public Class J07013画
         End If
 
         J0175.Text = StrConv(J0175.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0175.Text) Then
+        If Not Decimal.TryParse(J0175.Text, Nothing) Then
             J0175.Text = 0
             If Flg = False Then
                 Flg = True
@@ -530,7 +530,7 @@ Partial Public Class J07013画
         End If
 
         J0176.Text = StrConv(J0176.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0176.Text) Then
+        If Not Decimal.TryParse(J0176.Text, Nothing) Then
             J0176.Text = 0
             If Flg = False Then
                 Flg = True
@@ -542,7 +542,7 @@ Partial Public Class J07013画
 
         ' This is the last field checked. It gets focus only when no earlier field failed.
         J0177.Text = StrConv(J0177.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0177.Text) Then
+        If Not Decimal.TryParse(J0177.Text, Nothing) Then
             J0177.Text = 0
             If Flg = False Then
                 Flg = True
@@ -565,17 +565,9 @@ Partial Public Class J07013画
             Exit Function
         End If
 
-        ' This is reached only when every field passed IsNumeric and was reformatted.
+        ' This is reached only when every field passed Decimal.TryParse and was reformatted.
         Gamen_Check = True
 
-    End Function
-
-    ''' <summary>
-    ''' True when the text is numeric and can also be read by Decimal.Parse.
-    ''' </summary>
-    Private Function IsDecimalText(ByVal s As String) As Boolean
-        Dim d As Decimal
-        Return IsNumeric(s) AndAlso Decimal.TryParse(s, d)
     End Function
 
 

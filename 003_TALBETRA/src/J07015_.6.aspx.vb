@@ -23,9 +23,9 @@ Partial Public Class J07015画
         ' back to the box even when the check then fails and replaces it.
         J0011.Text = StrConv(J0011.Text, VbStrConv.Narrow)
         ' An empty box is not numeric, so a blank field becomes "0" and counts as an error rather
-        ' than being passed through silently. IsAmount accepts text that already has thousands
+        ' than being passed through silently. Decimal.TryParse accepts text that already has thousands
         ' separators, so a field formatted by an earlier check passes again.
-        If Not IsAmount(J0011.Text) Then
+        If Not Decimal.TryParse(J0011.Text, Nothing) Then
             ' The Integer 0 is converted to the string "0" on assignment. The user's invalid text
             ' is lost, and only focus and the message show which field was wrong.
             J0011.Text = 0
@@ -45,7 +45,7 @@ Partial Public Class J07015画
             J0011.Text = String.Format("{0:###,###,###,##0}", CDec(J0011.Text))
         End If
         J0012.Text = StrConv(J0012.Text, VbStrConv.Narrow)
-        If Not IsAmount(J0012.Text) Then
+        If Not Decimal.TryParse(J0012.Text, Nothing) Then
             J0012.Text = 0
             If Err_Flag = False Then
                 Err_Flag = True
@@ -55,7 +55,7 @@ Partial Public Class J07015画
             J0012.Text = String.Format("{0:###,###,###,##0}", CDec(J0012.Text))
         End If
         J0015.Text = StrConv(J0015.Text, VbStrConv.Narrow)
-        If Not IsAmount(J0015.Text) Then
+        If Not Decimal.TryParse(J0015.Text, Nothing) Then
             J0015.Text = 0
             If Err_Flag = False Then
                 Err_Flag = True
@@ -65,7 +65,7 @@ Partial Public Class J07015画
             J0015.Text = String.Format("{0:###,###,###,##0}", CDec(J0015.Text))
         End If
         J0016.Text = StrConv(J0016.Text, VbStrConv.Narrow)
-        If Not IsAmount(J0016.Text) Then
+        If Not Decimal.TryParse(J0016.Text, Nothing) Then
             J0016.Text = 0
             If Err_Flag = False Then
                 Err_Flag = True
@@ -75,7 +75,7 @@ Partial Public Class J07015画
             J0016.Text = String.Format("{0:###,###,###,##0}", CDec(J0016.Text))
         End If
         J0017.Text = StrConv(J0017.Text, VbStrConv.Narrow)
-        If Not IsAmount(J0017.Text) Then
+        If Not Decimal.TryParse(J0017.Text, Nothing) Then
             J0017.Text = 0
             If Err_Flag = False Then
                 Err_Flag = True
@@ -85,7 +85,7 @@ Partial Public Class J07015画
             J0017.Text = String.Format("{0:###,###,###,##0}", CDec(J0017.Text))
         End If
         J0031.Text = StrConv(J0031.Text, VbStrConv.Narrow)
-        If Not IsAmount(J0031.Text) Then
+        If Not Decimal.TryParse(J0031.Text, Nothing) Then
             J0031.Text = 0
             If Err_Flag = False Then
                 Err_Flag = True
@@ -95,7 +95,7 @@ Partial Public Class J07015画
             J0031.Text = String.Format("{0:###,###,###,##0}", CDec(J0031.Text))
         End If
         J0032.Text = StrConv(J0032.Text, VbStrConv.Narrow)
-        If Not IsAmount(J0032.Text) Then
+        If Not Decimal.TryParse(J0032.Text, Nothing) Then
             J0032.Text = 0
             If Err_Flag = False Then
                 Err_Flag = True
@@ -105,7 +105,7 @@ Partial Public Class J07015画
             J0032.Text = String.Format("{0:###,###,###,##0}", CDec(J0032.Text))
         End If
         J0035.Text = StrConv(J0035.Text, VbStrConv.Narrow)
-        If Not IsAmount(J0035.Text) Then
+        If Not Decimal.TryParse(J0035.Text, Nothing) Then
             J0035.Text = 0
             If Err_Flag = False Then
                 Err_Flag = True
@@ -115,7 +115,7 @@ Partial Public Class J07015画
             J0035.Text = String.Format("{0:###,###,###,##0}", CDec(J0035.Text))
         End If
         J0036.Text = StrConv(J0036.Text, VbStrConv.Narrow)
-        If Not IsAmount(J0036.Text) Then
+        If Not Decimal.TryParse(J0036.Text, Nothing) Then
             J0036.Text = 0
             If Err_Flag = False Then
                 Err_Flag = True
@@ -125,7 +125,7 @@ Partial Public Class J07015画
             J0036.Text = String.Format("{0:###,###,###,##0}", CDec(J0036.Text))
         End If
         J0037.Text = StrConv(J0037.Text, VbStrConv.Narrow)
-        If Not IsAmount(J0037.Text) Then
+        If Not Decimal.TryParse(J0037.Text, Nothing) Then
             J0037.Text = 0
             If Err_Flag = False Then
                 Err_Flag = True
@@ -135,7 +135,7 @@ Partial Public Class J07015画
             J0037.Text = String.Format("{0:###,###,###,##0}", CDec(J0037.Text))
         End If
         J0051.Text = StrConv(J0051.Text, VbStrConv.Narrow)
-        If Not IsAmount(J0051.Text) Then
+        If Not Decimal.TryParse(J0051.Text, Nothing) Then
             J0051.Text = 0
             If Err_Flag = False Then
                 Err_Flag = True
@@ -145,7 +145,7 @@ Partial Public Class J07015画
             J0051.Text = String.Format("{0:###,###,###,##0}", CDec(J0051.Text))
         End If
         J0052.Text = StrConv(J0052.Text, VbStrConv.Narrow)
-        If Not IsAmount(J0052.Text) Then
+        If Not Decimal.TryParse(J0052.Text, Nothing) Then
             J0052.Text = 0
             If Err_Flag = False Then
                 Err_Flag = True
@@ -155,7 +155,7 @@ Partial Public Class J07015画
             J0052.Text = String.Format("{0:###,###,###,##0}", CDec(J0052.Text))
         End If
         J0055.Text = StrConv(J0055.Text, VbStrConv.Narrow)
-        If Not IsAmount(J0055.Text) Then
+        If Not Decimal.TryParse(J0055.Text, Nothing) Then
             J0055.Text = 0
             If Err_Flag = False Then
                 Err_Flag = True
@@ -165,7 +165,7 @@ Partial Public Class J07015画
             J0055.Text = String.Format("{0:###,###,###,##0}", CDec(J0055.Text))
         End If
         J0056.Text = StrConv(J0056.Text, VbStrConv.Narrow)
-        If Not IsAmount(J0056.Text) Then
+        If Not Decimal.TryParse(J0056.Text, Nothing) Then
             J0056.Text = 0
             If Err_Flag = False Then
                 Err_Flag = True
@@ -175,7 +175,7 @@ Partial Public Class J07015画
             J0056.Text = String.Format("{0:###,###,###,##0}", CDec(J0056.Text))
         End If
         J0057.Text = StrConv(J0057.Text, VbStrConv.Narrow)
-        If Not IsAmount(J0057.Text) Then
+        If Not Decimal.TryParse(J0057.Text, Nothing) Then
             J0057.Text = 0
             If Err_Flag = False Then
                 Err_Flag = True
@@ -185,7 +185,7 @@ Partial Public Class J07015画
             J0057.Text = String.Format("{0:###,###,###,##0}", CDec(J0057.Text))
         End If
         J0071.Text = StrConv(J0071.Text, VbStrConv.Narrow)
-        If Not IsAmount(J0071.Text) Then
+        If Not Decimal.TryParse(J0071.Text, Nothing) Then
             J0071.Text = 0
             If Err_Flag = False Then
                 Err_Flag = True
@@ -195,7 +195,7 @@ Partial Public Class J07015画
             J0071.Text = String.Format("{0:###,###,###,##0}", CDec(J0071.Text))
         End If
         J0072.Text = StrConv(J0072.Text, VbStrConv.Narrow)
-        If Not IsAmount(J0072.Text) Then
+        If Not Decimal.TryParse(J0072.Text, Nothing) Then
             J0072.Text = 0
             If Err_Flag = False Then
                 Err_Flag = True
@@ -205,7 +205,7 @@ Partial Public Class J07015画
             J0072.Text = String.Format("{0:###,###,###,##0}", CDec(J0072.Text))
         End If
         J0075.Text = StrConv(J0075.Text, VbStrConv.Narrow)
-        If Not IsAmount(J0075.Text) Then
+        If Not Decimal.TryParse(J0075.Text, Nothing) Then
             J0075.Text = 0
             If Err_Flag = False Then
                 Err_Flag = True
@@ -215,7 +215,7 @@ Partial Public Class J07015画
             J0075.Text = String.Format("{0:###,###,###,##0}", CDec(J0075.Text))
         End If
         J0076.Text = StrConv(J0076.Text, VbStrConv.Narrow)
-        If Not IsAmount(J0076.Text) Then
+        If Not Decimal.TryParse(J0076.Text, Nothing) Then
             J0076.Text = 0
             If Err_Flag = False Then
                 Err_Flag = True
@@ -225,7 +225,7 @@ Partial Public Class J07015画
             J0076.Text = String.Format("{0:###,###,###,##0}", CDec(J0076.Text))
         End If
         J0091.Text = StrConv(J0091.Text, VbStrConv.Narrow)
-        If Not IsAmount(J0091.Text) Then
+        If Not Decimal.TryParse(J0091.Text, Nothing) Then
             J0091.Text = 0
             If Err_Flag = False Then
                 Err_Flag = True
@@ -235,7 +235,7 @@ Partial Public Class J07015画
             J0091.Text = String.Format("{0:###,###,###,##0}", CDec(J0091.Text))
         End If
         J0092.Text = StrConv(J0092.Text, VbStrConv.Narrow)
-        If Not IsAmount(J0092.Text) Then
+        If Not Decimal.TryParse(J0092.Text, Nothing) Then
             J0092.Text = 0
             If Err_Flag = False Then
                 Err_Flag = True
@@ -245,7 +245,7 @@ Partial Public Class J07015画
             J0092.Text = String.Format("{0:###,###,###,##0}", CDec(J0092.Text))
         End If
         J0095.Text = StrConv(J0095.Text, VbStrConv.Narrow)
-        If Not IsAmount(J0095.Text) Then
+        If Not Decimal.TryParse(J0095.Text, Nothing) Then
             J0095.Text = 0
             If Err_Flag = False Then
                 Err_Flag = True
@@ -255,7 +255,7 @@ Partial Public Class J07015画
             J0095.Text = String.Format("{0:###,###,###,##0}", CDec(J0095.Text))
         End If
         J0096.Text = StrConv(J0096.Text, VbStrConv.Narrow)
-        If Not IsAmount(J0096.Text) Then
+        If Not Decimal.TryParse(J0096.Text, Nothing) Then
             J0096.Text = 0
             If Err_Flag = False Then
                 Err_Flag = True
@@ -265,7 +265,7 @@ Partial Public Class J07015画
             J0096.Text = String.Format("{0:###,###,###,##0}", CDec(J0096.Text))
         End If
         J0111.Text = StrConv(J0111.Text, VbStrConv.Narrow)
-        If Not IsAmount(J0111.Text) Then
+        If Not Decimal.TryParse(J0111.Text, Nothing) Then
             J0111.Text = 0
             If Err_Flag = False Then
                 Err_Flag = True
@@ -275,7 +275,7 @@ Partial Public Class J07015画
             J0111.Text = String.Format("{0:###,###,###,##0}", CDec(J0111.Text))
         End If
         J0112.Text = StrConv(J0112.Text, VbStrConv.Narrow)
-        If Not IsAmount(J0112.Text) Then
+        If Not Decimal.TryParse(J0112.Text, Nothing) Then
             J0112.Text = 0
             If Err_Flag = False Then
                 Err_Flag = True
@@ -285,7 +285,7 @@ Partial Public Class J07015画
             J0112.Text = String.Format("{0:###,###,###,##0}", CDec(J0112.Text))
         End If
         J0115.Text = StrConv(J0115.Text, VbStrConv.Narrow)
-        If Not IsAmount(J0115.Text) Then
+        If Not Decimal.TryParse(J0115.Text, Nothing) Then
             J0115.Text = 0
             If Err_Flag = False Then
                 Err_Flag = True
@@ -295,7 +295,7 @@ Partial Public Class J07015画
             J0115.Text = String.Format("{0:###,###,###,##0}", CDec(J0115.Text))
         End If
         J0116.Text = StrConv(J0116.Text, VbStrConv.Narrow)
-        If Not IsAmount(J0116.Text) Then
+        If Not Decimal.TryParse(J0116.Text, Nothing) Then
             J0116.Text = 0
             If Err_Flag = False Then
                 Err_Flag = True
@@ -305,7 +305,7 @@ Partial Public Class J07015画
             J0116.Text = String.Format("{0:###,###,###,##0}", CDec(J0116.Text))
         End If
         J0131.Text = StrConv(J0131.Text, VbStrConv.Narrow)
-        If Not IsAmount(J0131.Text) Then
+        If Not Decimal.TryParse(J0131.Text, Nothing) Then
             J0131.Text = 0
             If Err_Flag = False Then
                 Err_Flag = True
@@ -315,7 +315,7 @@ Partial Public Class J07015画
             J0131.Text = String.Format("{0:###,###,###,##0}", CDec(J0131.Text))
         End If
         J0132.Text = StrConv(J0132.Text, VbStrConv.Narrow)
-        If Not IsAmount(J0132.Text) Then
+        If Not Decimal.TryParse(J0132.Text, Nothing) Then
             J0132.Text = 0
             If Err_Flag = False Then
                 Err_Flag = True
@@ -325,7 +325,7 @@ Partial Public Class J07015画
             J0132.Text = String.Format("{0:###,###,###,##0}", CDec(J0132.Text))
         End If
         J0135.Text = StrConv(J0135.Text, VbStrConv.Narrow)
-        If Not IsAmount(J0135.Text) Then
+        If Not Decimal.TryParse(J0135.Text, Nothing) Then
             J0135.Text = 0
             If Err_Flag = False Then
                 Err_Flag = True
@@ -335,7 +335,7 @@ Partial Public Class J07015画
             J0135.Text = String.Format("{0:###,###,###,##0}", CDec(J0135.Text))
         End If
         J0136.Text = StrConv(J0136.Text, VbStrConv.Narrow)
-        If Not IsAmount(J0136.Text) Then
+        If Not Decimal.TryParse(J0136.Text, Nothing) Then
             J0136.Text = 0
             If Err_Flag = False Then
                 Err_Flag = True
@@ -345,7 +345,7 @@ Partial Public Class J07015画
             J0136.Text = String.Format("{0:###,###,###,##0}", CDec(J0136.Text))
         End If
         J0137.Text = StrConv(J0137.Text, VbStrConv.Narrow)
-        If Not IsAmount(J0137.Text) Then
+        If Not Decimal.TryParse(J0137.Text, Nothing) Then
             J0137.Text = 0
             If Err_Flag = False Then
                 Err_Flag = True
@@ -355,7 +355,7 @@ Partial Public Class J07015画
             J0137.Text = String.Format("{0:###,###,###,##0}", CDec(J0137.Text))
         End If
         J0141.Text = StrConv(J0141.Text, VbStrConv.Narrow)
-        If Not IsAmount(J0141.Text) Then
+        If Not Decimal.TryParse(J0141.Text, Nothing) Then
             J0141.Text = 0
             If Err_Flag = False Then
                 Err_Flag = True
@@ -365,7 +365,7 @@ Partial Public Class J07015画
             J0141.Text = String.Format("{0:###,###,###,##0}", CDec(J0141.Text))
         End If
         J0142.Text = StrConv(J0142.Text, VbStrConv.Narrow)
-        If Not IsAmount(J0142.Text) Then
+        If Not Decimal.TryParse(J0142.Text, Nothing) Then
             J0142.Text = 0
             If Err_Flag = False Then
                 Err_Flag = True
@@ -375,7 +375,7 @@ Partial Public Class J07015画
             J0142.Text = String.Format("{0:###,###,###,##0}", CDec(J0142.Text))
         End If
         J0145.Text = StrConv(J0145.Text, VbStrConv.Narrow)
-        If Not IsAmount(J0145.Text) Then
+        If Not Decimal.TryParse(J0145.Text, Nothing) Then
             J0145.Text = 0
             If Err_Flag = False Then
                 Err_Flag = True
@@ -385,7 +385,7 @@ Partial Public Class J07015画
             J0145.Text = String.Format("{0:###,###,###,##0}", CDec(J0145.Text))
         End If
         J0146.Text = StrConv(J0146.Text, VbStrConv.Narrow)
-        If Not IsAmount(J0146.Text) Then
+        If Not Decimal.TryParse(J0146.Text, Nothing) Then
             J0146.Text = 0
             If Err_Flag = False Then
                 Err_Flag = True
@@ -395,7 +395,7 @@ Partial Public Class J07015画
             J0146.Text = String.Format("{0:###,###,###,##0}", CDec(J0146.Text))
         End If
         J0147.Text = StrConv(J0147.Text, VbStrConv.Narrow)
-        If Not IsAmount(J0147.Text) Then
+        If Not Decimal.TryParse(J0147.Text, Nothing) Then
             J0147.Text = 0
             If Err_Flag = False Then
                 Err_Flag = True
@@ -405,7 +405,7 @@ Partial Public Class J07015画
             J0147.Text = String.Format("{0:###,###,###,##0}", CDec(J0147.Text))
         End If
         J0161.Text = StrConv(J0161.Text, VbStrConv.Narrow)
-        If Not IsAmount(J0161.Text) Then
+        If Not Decimal.TryParse(J0161.Text, Nothing) Then
             J0161.Text = 0
             If Err_Flag = False Then
                 Err_Flag = True
@@ -415,7 +415,7 @@ Partial Public Class J07015画
             J0161.Text = String.Format("{0:###,###,###,##0}", CDec(J0161.Text))
         End If
         J0162.Text = StrConv(J0162.Text, VbStrConv.Narrow)
-        If Not IsAmount(J0162.Text) Then
+        If Not Decimal.TryParse(J0162.Text, Nothing) Then
             J0162.Text = 0
             If Err_Flag = False Then
                 Err_Flag = True
@@ -425,7 +425,7 @@ Partial Public Class J07015画
             J0162.Text = String.Format("{0:###,###,###,##0}", CDec(J0162.Text))
         End If
         J0165.Text = StrConv(J0165.Text, VbStrConv.Narrow)
-        If Not IsAmount(J0165.Text) Then
+        If Not Decimal.TryParse(J0165.Text, Nothing) Then
             J0165.Text = 0
             If Err_Flag = False Then
                 Err_Flag = True
@@ -435,7 +435,7 @@ Partial Public Class J07015画
             J0165.Text = String.Format("{0:###,###,###,##0}", CDec(J0165.Text))
         End If
         J0166.Text = StrConv(J0166.Text, VbStrConv.Narrow)
-        If Not IsAmount(J0166.Text) Then
+        If Not Decimal.TryParse(J0166.Text, Nothing) Then
             J0166.Text = 0
             If Err_Flag = False Then
                 Err_Flag = True
@@ -445,7 +445,7 @@ Partial Public Class J07015画
             J0166.Text = String.Format("{0:###,###,###,##0}", CDec(J0166.Text))
         End If
         J0167.Text = StrConv(J0167.Text, VbStrConv.Narrow)
-        If Not IsAmount(J0167.Text) Then
+        If Not Decimal.TryParse(J0167.Text, Nothing) Then
             J0167.Text = 0
             If Err_Flag = False Then
                 Err_Flag = True
@@ -455,7 +455,7 @@ Partial Public Class J07015画
             J0167.Text = String.Format("{0:###,###,###,##0}", CDec(J0167.Text))
         End If
         J0171.Text = StrConv(J0171.Text, VbStrConv.Narrow)
-        If Not IsAmount(J0171.Text) Then
+        If Not Decimal.TryParse(J0171.Text, Nothing) Then
             J0171.Text = 0
             If Err_Flag = False Then
                 Err_Flag = True
@@ -465,7 +465,7 @@ Partial Public Class J07015画
             J0171.Text = String.Format("{0:###,###,###,##0}", CDec(J0171.Text))
         End If
         J0172.Text = StrConv(J0172.Text, VbStrConv.Narrow)
-        If Not IsAmount(J0172.Text) Then
+        If Not Decimal.TryParse(J0172.Text, Nothing) Then
             J0172.Text = 0
             If Err_Flag = False Then
                 Err_Flag = True
@@ -475,7 +475,7 @@ Partial Public Class J07015画
             J0172.Text = String.Format("{0:###,###,###,##0}", CDec(J0172.Text))
         End If
         J0175.Text = StrConv(J0175.Text, VbStrConv.Narrow)
-        If Not IsAmount(J0175.Text) Then
+        If Not Decimal.TryParse(J0175.Text, Nothing) Then
             J0175.Text = 0
             If Err_Flag = False Then
                 Err_Flag = True
@@ -485,7 +485,7 @@ Partial Public Class J07015画
             J0175.Text = String.Format("{0:###,###,###,##0}", CDec(J0175.Text))
         End If
         J0176.Text = StrConv(J0176.Text, VbStrConv.Narrow)
-        If Not IsAmount(J0176.Text) Then
+        If Not Decimal.TryParse(J0176.Text, Nothing) Then
             J0176.Text = 0
             If Err_Flag = False Then
                 Err_Flag = True
@@ -497,7 +497,7 @@ Partial Public Class J07015画
         ' This is the last field checked. A new amount field needs its own block in this sequence,
         ' in the position that matches where it should rank for focus.
         J0177.Text = StrConv(J0177.Text, VbStrConv.Narrow)
-        If Not IsAmount(J0177.Text) Then
+        If Not Decimal.TryParse(J0177.Text, Nothing) Then
             J0177.Text = 0
             If Err_Flag = False Then
                 Err_Flag = True
@@ -524,14 +524,6 @@ Partial Public Class J07015画
         ' whole number that Decimal.Parse can read back.
         Return True
 
-    End Function
-
-    ''' <summary>
-    ''' 金額として読める文字列か判定
-    ''' </summary>
-    Private Function IsAmount(ByVal text As String) As Boolean
-        Dim value As Decimal
-        Return Decimal.TryParse(text, value)
     End Function
 
 

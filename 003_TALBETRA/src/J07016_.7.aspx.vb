@@ -26,7 +26,7 @@ Partial Public Class J07016画
         ' instead of being skipped. A passing value gets thousands separators and no decimals:
         ' 1234567 becomes 1,234,567, 0 stays 0 because of the final 0 placeholder, and 1234.56
         ' becomes 1,235.
-        If Not IsDecimalText(J0011.Text) Then
+        If Not Decimal.TryParse(J0011.Text, Nothing) Then
             ' The Integer 0 is stored as the text "0", and what the user typed is lost. After the
             ' warning the field shows 0, not the bad entry.
             J0011.Text = 0
@@ -45,7 +45,7 @@ Partial Public Class J07016画
         ' Each block below repeats the same steps for one field. A new field needs a full block in
         ' its place in the focus order, including the guard on blnError.
         J0012.Text = StrConv(J0012.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0012.Text) Then
+        If Not Decimal.TryParse(J0012.Text, Nothing) Then
             J0012.Text = 0
             If Not blnError Then
                 blnError = True
@@ -57,7 +57,7 @@ Partial Public Class J07016画
         End If
 
         J0014.Text = StrConv(J0014.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0014.Text) Then
+        If Not Decimal.TryParse(J0014.Text, Nothing) Then
             J0014.Text = 0
             If Not blnError Then
                 blnError = True
@@ -69,7 +69,7 @@ Partial Public Class J07016画
         End If
 
         J0015.Text = StrConv(J0015.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0015.Text) Then
+        If Not Decimal.TryParse(J0015.Text, Nothing) Then
             J0015.Text = 0
             If Not blnError Then
                 blnError = True
@@ -81,7 +81,7 @@ Partial Public Class J07016画
         End If
 
         J0016.Text = StrConv(J0016.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0016.Text) Then
+        If Not Decimal.TryParse(J0016.Text, Nothing) Then
             J0016.Text = 0
             If Not blnError Then
                 blnError = True
@@ -93,7 +93,7 @@ Partial Public Class J07016画
         End If
 
         J0017.Text = StrConv(J0017.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0017.Text) Then
+        If Not Decimal.TryParse(J0017.Text, Nothing) Then
             J0017.Text = 0
             If Not blnError Then
                 blnError = True
@@ -105,7 +105,7 @@ Partial Public Class J07016画
         End If
 
         J0031.Text = StrConv(J0031.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0031.Text) Then
+        If Not Decimal.TryParse(J0031.Text, Nothing) Then
             J0031.Text = 0
             If Not blnError Then
                 blnError = True
@@ -117,7 +117,7 @@ Partial Public Class J07016画
         End If
 
         J0032.Text = StrConv(J0032.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0032.Text) Then
+        If Not Decimal.TryParse(J0032.Text, Nothing) Then
             J0032.Text = 0
             If Not blnError Then
                 blnError = True
@@ -129,7 +129,7 @@ Partial Public Class J07016画
         End If
 
         J0034.Text = StrConv(J0034.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0034.Text) Then
+        If Not Decimal.TryParse(J0034.Text, Nothing) Then
             J0034.Text = 0
             If Not blnError Then
                 blnError = True
@@ -141,7 +141,7 @@ Partial Public Class J07016画
         End If
 
         J0035.Text = StrConv(J0035.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0035.Text) Then
+        If Not Decimal.TryParse(J0035.Text, Nothing) Then
             J0035.Text = 0
             If Not blnError Then
                 blnError = True
@@ -153,7 +153,7 @@ Partial Public Class J07016画
         End If
 
         J0036.Text = StrConv(J0036.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0036.Text) Then
+        If Not Decimal.TryParse(J0036.Text, Nothing) Then
             J0036.Text = 0
             If Not blnError Then
                 blnError = True
@@ -165,7 +165,7 @@ Partial Public Class J07016画
         End If
 
         J0037.Text = StrConv(J0037.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0037.Text) Then
+        If Not Decimal.TryParse(J0037.Text, Nothing) Then
             J0037.Text = 0
             If Not blnError Then
                 blnError = True
@@ -177,7 +177,7 @@ Partial Public Class J07016画
         End If
 
         J0051.Text = StrConv(J0051.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0051.Text) Then
+        If Not Decimal.TryParse(J0051.Text, Nothing) Then
             J0051.Text = 0
             If Not blnError Then
                 blnError = True
@@ -189,7 +189,7 @@ Partial Public Class J07016画
         End If
 
         J0052.Text = StrConv(J0052.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0052.Text) Then
+        If Not Decimal.TryParse(J0052.Text, Nothing) Then
             J0052.Text = 0
             If Not blnError Then
                 blnError = True
@@ -201,7 +201,7 @@ Partial Public Class J07016画
         End If
 
         J0054.Text = StrConv(J0054.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0054.Text) Then
+        If Not Decimal.TryParse(J0054.Text, Nothing) Then
             J0054.Text = 0
             If Not blnError Then
                 blnError = True
@@ -213,7 +213,7 @@ Partial Public Class J07016画
         End If
 
         J0055.Text = StrConv(J0055.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0055.Text) Then
+        If Not Decimal.TryParse(J0055.Text, Nothing) Then
             J0055.Text = 0
             If Not blnError Then
                 blnError = True
@@ -225,7 +225,7 @@ Partial Public Class J07016画
         End If
 
         J0056.Text = StrConv(J0056.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0056.Text) Then
+        If Not Decimal.TryParse(J0056.Text, Nothing) Then
             J0056.Text = 0
             If Not blnError Then
                 blnError = True
@@ -237,7 +237,7 @@ Partial Public Class J07016画
         End If
 
         J0057.Text = StrConv(J0057.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0057.Text) Then
+        If Not Decimal.TryParse(J0057.Text, Nothing) Then
             J0057.Text = 0
             If Not blnError Then
                 blnError = True
@@ -249,7 +249,7 @@ Partial Public Class J07016画
         End If
 
         J0071.Text = StrConv(J0071.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0071.Text) Then
+        If Not Decimal.TryParse(J0071.Text, Nothing) Then
             J0071.Text = 0
             If Not blnError Then
                 blnError = True
@@ -261,7 +261,7 @@ Partial Public Class J07016画
         End If
 
         J0072.Text = StrConv(J0072.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0072.Text) Then
+        If Not Decimal.TryParse(J0072.Text, Nothing) Then
             J0072.Text = 0
             If Not blnError Then
                 blnError = True
@@ -273,7 +273,7 @@ Partial Public Class J07016画
         End If
 
         J0075.Text = StrConv(J0075.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0075.Text) Then
+        If Not Decimal.TryParse(J0075.Text, Nothing) Then
             J0075.Text = 0
             If Not blnError Then
                 blnError = True
@@ -285,7 +285,7 @@ Partial Public Class J07016画
         End If
 
         J0076.Text = StrConv(J0076.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0076.Text) Then
+        If Not Decimal.TryParse(J0076.Text, Nothing) Then
             J0076.Text = 0
             If Not blnError Then
                 blnError = True
@@ -298,7 +298,7 @@ Partial Public Class J07016画
 
 
         J0091.Text = StrConv(J0091.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0091.Text) Then
+        If Not Decimal.TryParse(J0091.Text, Nothing) Then
             J0091.Text = 0
             If Not blnError Then
                 blnError = True
@@ -310,7 +310,7 @@ Partial Public Class J07016画
         End If
 
         J0092.Text = StrConv(J0092.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0092.Text) Then
+        If Not Decimal.TryParse(J0092.Text, Nothing) Then
             J0092.Text = 0
             If Not blnError Then
                 blnError = True
@@ -322,7 +322,7 @@ Partial Public Class J07016画
         End If
 
         J0095.Text = StrConv(J0095.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0095.Text) Then
+        If Not Decimal.TryParse(J0095.Text, Nothing) Then
             J0095.Text = 0
             If Not blnError Then
                 blnError = True
@@ -334,7 +334,7 @@ Partial Public Class J07016画
         End If
 
         J0096.Text = StrConv(J0096.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0096.Text) Then
+        If Not Decimal.TryParse(J0096.Text, Nothing) Then
             J0096.Text = 0
             If Not blnError Then
                 blnError = True
@@ -346,7 +346,7 @@ Partial Public Class J07016画
         End If
 
         J0111.Text = StrConv(J0111.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0111.Text) Then
+        If Not Decimal.TryParse(J0111.Text, Nothing) Then
             J0111.Text = 0
             If Not blnError Then
                 blnError = True
@@ -358,7 +358,7 @@ Partial Public Class J07016画
         End If
 
         J0112.Text = StrConv(J0112.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0112.Text) Then
+        If Not Decimal.TryParse(J0112.Text, Nothing) Then
             J0112.Text = 0
             If Not blnError Then
                 blnError = True
@@ -369,7 +369,7 @@ Partial Public Class J07016画
             J0112.Text = String.Format("{0:###,###,###,##0}", CDec(J0112.Text))
         End If
         J0115.Text = StrConv(J0115.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0115.Text) Then
+        If Not Decimal.TryParse(J0115.Text, Nothing) Then
             J0115.Text = 0
             If Not blnError Then
                 blnError = True
@@ -381,7 +381,7 @@ Partial Public Class J07016画
         End If
 
         J0116.Text = StrConv(J0116.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0116.Text) Then
+        If Not Decimal.TryParse(J0116.Text, Nothing) Then
             J0116.Text = 0
             If Not blnError Then
                 blnError = True
@@ -393,7 +393,7 @@ Partial Public Class J07016画
         End If
 
         J0131.Text = StrConv(J0131.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0131.Text) Then
+        If Not Decimal.TryParse(J0131.Text, Nothing) Then
             J0131.Text = 0
             If Not blnError Then
                 blnError = True
@@ -406,7 +406,7 @@ Partial Public Class J07016画
 
 
         J0132.Text = StrConv(J0132.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0132.Text) Then
+        If Not Decimal.TryParse(J0132.Text, Nothing) Then
             J0132.Text = 0
             If Not blnError Then
                 blnError = True
@@ -418,7 +418,7 @@ Partial Public Class J07016画
         End If
 
         J0134.Text = StrConv(J0134.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0134.Text) Then
+        If Not Decimal.TryParse(J0134.Text, Nothing) Then
             J0134.Text = 0
             If Not blnError Then
                 blnError = True
@@ -430,7 +430,7 @@ Partial Public Class J07016画
         End If
 
         J0135.Text = StrConv(J0135.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0135.Text) Then
+        If Not Decimal.TryParse(J0135.Text, Nothing) Then
             J0135.Text = 0
             If Not blnError Then
                 blnError = True
@@ -442,7 +442,7 @@ Partial Public Class J07016画
         End If
 
         J0136.Text = StrConv(J0136.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0136.Text) Then
+        If Not Decimal.TryParse(J0136.Text, Nothing) Then
             J0136.Text = 0
             If Not blnError Then
                 blnError = True
@@ -454,7 +454,7 @@ Partial Public Class J07016画
         End If
 
         J0137.Text = StrConv(J0137.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0137.Text) Then
+        If Not Decimal.TryParse(J0137.Text, Nothing) Then
             J0137.Text = 0
             If Not blnError Then
                 blnError = True
@@ -466,7 +466,7 @@ Partial Public Class J07016画
         End If
 
         J0141.Text = StrConv(J0141.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0141.Text) Then
+        If Not Decimal.TryParse(J0141.Text, Nothing) Then
             J0141.Text = 0
             If Not blnError Then
                 blnError = True
@@ -478,7 +478,7 @@ Partial Public Class J07016画
         End If
 
         J0142.Text = StrConv(J0142.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0142.Text) Then
+        If Not Decimal.TryParse(J0142.Text, Nothing) Then
             J0142.Text = 0
             If Not blnError Then
                 blnError = True
@@ -490,7 +490,7 @@ Partial Public Class J07016画
         End If
 
         J0144.Text = StrConv(J0144.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0144.Text) Then
+        If Not Decimal.TryParse(J0144.Text, Nothing) Then
             J0144.Text = 0
             If Not blnError Then
                 blnError = True
@@ -502,7 +502,7 @@ Partial Public Class J07016画
         End If
 
         J0145.Text = StrConv(J0145.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0145.Text) Then
+        If Not Decimal.TryParse(J0145.Text, Nothing) Then
             J0145.Text = 0
             If Not blnError Then
                 blnError = True
@@ -514,7 +514,7 @@ Partial Public Class J07016画
         End If
 
         J0146.Text = StrConv(J0146.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0146.Text) Then
+        If Not Decimal.TryParse(J0146.Text, Nothing) Then
             J0146.Text = 0
             If Not blnError Then
                 blnError = True
@@ -526,7 +526,7 @@ Partial Public Class J07016画
         End If
 
         J0147.Text = StrConv(J0147.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0147.Text) Then
+        If Not Decimal.TryParse(J0147.Text, Nothing) Then
             J0147.Text = 0
             If Not blnError Then
                 blnError = True
@@ -538,7 +538,7 @@ Partial Public Class J07016画
         End If
 
         J0161.Text = StrConv(J0161.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0161.Text) Then
+        If Not Decimal.TryParse(J0161.Text, Nothing) Then
             J0161.Text = 0
             If Not blnError Then
                 blnError = True
@@ -550,7 +550,7 @@ Partial Public Class J07016画
         End If
 
         J0162.Text = StrConv(J0162.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0162.Text) Then
+        If Not Decimal.TryParse(J0162.Text, Nothing) Then
             J0162.Text = 0
             If Not blnError Then
                 blnError = True
@@ -562,7 +562,7 @@ Partial Public Class J07016画
         End If
 
         J0165.Text = StrConv(J0165.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0165.Text) Then
+        If Not Decimal.TryParse(J0165.Text, Nothing) Then
             J0165.Text = 0
             If Not blnError Then
                 blnError = True
@@ -574,7 +574,7 @@ Partial Public Class J07016画
         End If
 
         J0166.Text = StrConv(J0166.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0166.Text) Then
+        If Not Decimal.TryParse(J0166.Text, Nothing) Then
             J0166.Text = 0
             If Not blnError Then
                 blnError = True
@@ -586,7 +586,7 @@ Partial Public Class J07016画
         End If
 
         J0167.Text = StrConv(J0167.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0167.Text) Then
+        If Not Decimal.TryParse(J0167.Text, Nothing) Then
             J0167.Text = 0
             If Not blnError Then
                 blnError = True
@@ -598,7 +598,7 @@ Partial Public Class J07016画
         End If
 
         J0171.Text = StrConv(J0171.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0171.Text) Then
+        If Not Decimal.TryParse(J0171.Text, Nothing) Then
             J0171.Text = 0
             If Not blnError Then
                 blnError = True
@@ -610,7 +610,7 @@ Partial Public Class J07016画
         End If
 
         J0172.Text = StrConv(J0172.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0172.Text) Then
+        If Not Decimal.TryParse(J0172.Text, Nothing) Then
             J0172.Text = 0
             If Not blnError Then
                 blnError = True
@@ -622,7 +622,7 @@ Partial Public Class J07016画
         End If
 
         J0175.Text = StrConv(J0175.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0175.Text) Then
+        If Not Decimal.TryParse(J0175.Text, Nothing) Then
             J0175.Text = 0
             If Not blnError Then
                 blnError = True
@@ -634,7 +634,7 @@ Partial Public Class J07016画
         End If
 
         J0176.Text = StrConv(J0176.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0176.Text) Then
+        If Not Decimal.TryParse(J0176.Text, Nothing) Then
             J0176.Text = 0
             If Not blnError Then
                 blnError = True
@@ -646,7 +646,7 @@ Partial Public Class J07016画
         End If
 
         J0177.Text = StrConv(J0177.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J0177.Text) Then
+        If Not Decimal.TryParse(J0177.Text, Nothing) Then
             J0177.Text = 0
             If Not blnError Then
                 blnError = True
@@ -673,13 +673,5 @@ Partial Public Class J07016画
             ' values back must accept the separators.
             Return True
         End If
-    End Function
-
-    ''' <summary>
-    ''' Returns True only if the text can be read by Decimal.Parse with its default settings.
-    ''' </summary>
-    Private Function IsDecimalText(ByVal text As String) As Boolean
-        Dim value As Decimal
-        Return Decimal.TryParse(text, value)
     End Function
 End Class

@@ -25,7 +25,7 @@ Partial Public Class J070211画
         J0011.Text = StrConv(J0011.Text, VbStrConv.Narrow)
         ' An empty box fails here, so a blank amount counts as an error and is replaced with 0
         ' rather than passing.
-        If IsDecimalText(J0011.Text) = False Then
+        If Decimal.TryParse(J0011.Text, Nothing) = False Then
             ' The Integer 0 becomes the text "0" through implicit conversion. The box keeps this
             ' value after the error, so saving again without edits passes for this box.
             J0011.Text = 0
@@ -48,7 +48,7 @@ Partial Public Class J070211画
         ' box. A box added to the page is only checked if it gets its own block. The block's
         ' position decides whether that box takes focus ahead of the others.
         J0012.Text = StrConv(J0012.Text, VbStrConv.Narrow)
-        If IsDecimalText(J0012.Text) = False Then
+        If Decimal.TryParse(J0012.Text, Nothing) = False Then
             J0012.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -58,7 +58,7 @@ Partial Public Class J070211画
             J0012.Text = String.Format("{0:###,###,###,##0}", CDec(J0012.Text))
         End If
         J0015.Text = StrConv(J0015.Text, VbStrConv.Narrow)
-        If IsDecimalText(J0015.Text) = False Then
+        If Decimal.TryParse(J0015.Text, Nothing) = False Then
             J0015.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -68,7 +68,7 @@ Partial Public Class J070211画
             J0015.Text = String.Format("{0:###,###,###,##0}", CDec(J0015.Text))
         End If
         J0016.Text = StrConv(J0016.Text, VbStrConv.Narrow)
-        If IsDecimalText(J0016.Text) = False Then
+        If Decimal.TryParse(J0016.Text, Nothing) = False Then
             J0016.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -78,7 +78,7 @@ Partial Public Class J070211画
             J0016.Text = String.Format("{0:###,###,###,##0}", CDec(J0016.Text))
         End If
         J0017.Text = StrConv(J0017.Text, VbStrConv.Narrow)
-        If IsDecimalText(J0017.Text) = False Then
+        If Decimal.TryParse(J0017.Text, Nothing) = False Then
             J0017.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -88,7 +88,7 @@ Partial Public Class J070211画
             J0017.Text = String.Format("{0:###,###,###,##0}", CDec(J0017.Text))
         End If
         J0031.Text = StrConv(J0031.Text, VbStrConv.Narrow)
-        If IsDecimalText(J0031.Text) = False Then
+        If Decimal.TryParse(J0031.Text, Nothing) = False Then
             J0031.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -98,7 +98,7 @@ Partial Public Class J070211画
             J0031.Text = String.Format("{0:###,###,###,##0}", CDec(J0031.Text))
         End If
         J0032.Text = StrConv(J0032.Text, VbStrConv.Narrow)
-        If IsDecimalText(J0032.Text) = False Then
+        If Decimal.TryParse(J0032.Text, Nothing) = False Then
             J0032.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -108,7 +108,7 @@ Partial Public Class J070211画
             J0032.Text = String.Format("{0:###,###,###,##0}", CDec(J0032.Text))
         End If
         J0035.Text = StrConv(J0035.Text, VbStrConv.Narrow)
-        If IsDecimalText(J0035.Text) = False Then
+        If Decimal.TryParse(J0035.Text, Nothing) = False Then
             J0035.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -118,7 +118,7 @@ Partial Public Class J070211画
             J0035.Text = String.Format("{0:###,###,###,##0}", CDec(J0035.Text))
         End If
         J0036.Text = StrConv(J0036.Text, VbStrConv.Narrow)
-        If IsDecimalText(J0036.Text) = False Then
+        If Decimal.TryParse(J0036.Text, Nothing) = False Then
             J0036.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -128,7 +128,7 @@ Partial Public Class J070211画
             J0036.Text = String.Format("{0:###,###,###,##0}", CDec(J0036.Text))
         End If
         J0037.Text = StrConv(J0037.Text, VbStrConv.Narrow)
-        If IsDecimalText(J0037.Text) = False Then
+        If Decimal.TryParse(J0037.Text, Nothing) = False Then
             J0037.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -138,7 +138,7 @@ Partial Public Class J070211画
             J0037.Text = String.Format("{0:###,###,###,##0}", CDec(J0037.Text))
         End If
         J0051.Text = StrConv(J0051.Text, VbStrConv.Narrow)
-        If IsDecimalText(J0051.Text) = False Then
+        If Decimal.TryParse(J0051.Text, Nothing) = False Then
             J0051.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -148,7 +148,7 @@ Partial Public Class J070211画
             J0051.Text = String.Format("{0:###,###,###,##0}", CDec(J0051.Text))
         End If
         J0052.Text = StrConv(J0052.Text, VbStrConv.Narrow)
-        If IsDecimalText(J0052.Text) = False Then
+        If Decimal.TryParse(J0052.Text, Nothing) = False Then
             J0052.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -158,7 +158,7 @@ Partial Public Class J070211画
             J0052.Text = String.Format("{0:###,###,###,##0}", CDec(J0052.Text))
         End If
         J0055.Text = StrConv(J0055.Text, VbStrConv.Narrow)
-        If IsDecimalText(J0055.Text) = False Then
+        If Decimal.TryParse(J0055.Text, Nothing) = False Then
             J0055.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -168,7 +168,7 @@ Partial Public Class J070211画
             J0055.Text = String.Format("{0:###,###,###,##0}", CDec(J0055.Text))
         End If
         J0056.Text = StrConv(J0056.Text, VbStrConv.Narrow)
-        If IsDecimalText(J0056.Text) = False Then
+        If Decimal.TryParse(J0056.Text, Nothing) = False Then
             J0056.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -178,7 +178,7 @@ Partial Public Class J070211画
             J0056.Text = String.Format("{0:###,###,###,##0}", CDec(J0056.Text))
         End If
         J0057.Text = StrConv(J0057.Text, VbStrConv.Narrow)
-        If IsDecimalText(J0057.Text) = False Then
+        If Decimal.TryParse(J0057.Text, Nothing) = False Then
             J0057.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -188,7 +188,7 @@ Partial Public Class J070211画
             J0057.Text = String.Format("{0:###,###,###,##0}", CDec(J0057.Text))
         End If
         J0071.Text = StrConv(J0071.Text, VbStrConv.Narrow)
-        If IsDecimalText(J0071.Text) = False Then
+        If Decimal.TryParse(J0071.Text, Nothing) = False Then
             J0071.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -198,7 +198,7 @@ Partial Public Class J070211画
             J0071.Text = String.Format("{0:###,###,###,##0}", CDec(J0071.Text))
         End If
         J0072.Text = StrConv(J0072.Text, VbStrConv.Narrow)
-        If IsDecimalText(J0072.Text) = False Then
+        If Decimal.TryParse(J0072.Text, Nothing) = False Then
             J0072.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -208,7 +208,7 @@ Partial Public Class J070211画
             J0072.Text = String.Format("{0:###,###,###,##0}", CDec(J0072.Text))
         End If
         J0075.Text = StrConv(J0075.Text, VbStrConv.Narrow)
-        If IsDecimalText(J0075.Text) = False Then
+        If Decimal.TryParse(J0075.Text, Nothing) = False Then
             J0075.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -218,7 +218,7 @@ Partial Public Class J070211画
             J0075.Text = String.Format("{0:###,###,###,##0}", CDec(J0075.Text))
         End If
         J0076.Text = StrConv(J0076.Text, VbStrConv.Narrow)
-        If IsDecimalText(J0076.Text) = False Then
+        If Decimal.TryParse(J0076.Text, Nothing) = False Then
             J0076.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -228,7 +228,7 @@ Partial Public Class J070211画
             J0076.Text = String.Format("{0:###,###,###,##0}", CDec(J0076.Text))
         End If
         J0091.Text = StrConv(J0091.Text, VbStrConv.Narrow)
-        If IsDecimalText(J0091.Text) = False Then
+        If Decimal.TryParse(J0091.Text, Nothing) = False Then
             J0091.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -238,7 +238,7 @@ Partial Public Class J070211画
             J0091.Text = String.Format("{0:###,###,###,##0}", CDec(J0091.Text))
         End If
         J0092.Text = StrConv(J0092.Text, VbStrConv.Narrow)
-        If IsDecimalText(J0092.Text) = False Then
+        If Decimal.TryParse(J0092.Text, Nothing) = False Then
             J0092.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -248,7 +248,7 @@ Partial Public Class J070211画
             J0092.Text = String.Format("{0:###,###,###,##0}", CDec(J0092.Text))
         End If
         J0095.Text = StrConv(J0095.Text, VbStrConv.Narrow)
-        If IsDecimalText(J0095.Text) = False Then
+        If Decimal.TryParse(J0095.Text, Nothing) = False Then
             J0095.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -258,7 +258,7 @@ Partial Public Class J070211画
             J0095.Text = String.Format("{0:###,###,###,##0}", CDec(J0095.Text))
         End If
         J0096.Text = StrConv(J0096.Text, VbStrConv.Narrow)
-        If IsDecimalText(J0096.Text) = False Then
+        If Decimal.TryParse(J0096.Text, Nothing) = False Then
             J0096.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -268,7 +268,7 @@ Partial Public Class J070211画
             J0096.Text = String.Format("{0:###,###,###,##0}", CDec(J0096.Text))
         End If
         J0111.Text = StrConv(J0111.Text, VbStrConv.Narrow)
-        If IsDecimalText(J0111.Text) = False Then
+        If Decimal.TryParse(J0111.Text, Nothing) = False Then
             J0111.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -278,7 +278,7 @@ Partial Public Class J070211画
             J0111.Text = String.Format("{0:###,###,###,##0}", CDec(J0111.Text))
         End If
         J0112.Text = StrConv(J0112.Text, VbStrConv.Narrow)
-        If IsDecimalText(J0112.Text) = False Then
+        If Decimal.TryParse(J0112.Text, Nothing) = False Then
             J0112.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -288,7 +288,7 @@ Partial Public Class J070211画
             J0112.Text = String.Format("{0:###,###,###,##0}", CDec(J0112.Text))
         End If
         J0115.Text = StrConv(J0115.Text, VbStrConv.Narrow)
-        If IsDecimalText(J0115.Text) = False Then
+        If Decimal.TryParse(J0115.Text, Nothing) = False Then
             J0115.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -298,7 +298,7 @@ Partial Public Class J070211画
             J0115.Text = String.Format("{0:###,###,###,##0}", CDec(J0115.Text))
         End If
         J0116.Text = StrConv(J0116.Text, VbStrConv.Narrow)
-        If IsDecimalText(J0116.Text) = False Then
+        If Decimal.TryParse(J0116.Text, Nothing) = False Then
             J0116.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -308,7 +308,7 @@ Partial Public Class J070211画
             J0116.Text = String.Format("{0:###,###,###,##0}", CDec(J0116.Text))
         End If
         J0131.Text = StrConv(J0131.Text, VbStrConv.Narrow)
-        If IsDecimalText(J0131.Text) = False Then
+        If Decimal.TryParse(J0131.Text, Nothing) = False Then
             J0131.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -318,7 +318,7 @@ Partial Public Class J070211画
             J0131.Text = String.Format("{0:###,###,###,##0}", CDec(J0131.Text))
         End If
         J0132.Text = StrConv(J0132.Text, VbStrConv.Narrow)
-        If IsDecimalText(J0132.Text) = False Then
+        If Decimal.TryParse(J0132.Text, Nothing) = False Then
             J0132.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -328,7 +328,7 @@ Partial Public Class J070211画
             J0132.Text = String.Format("{0:###,###,###,##0}", CDec(J0132.Text))
         End If
         J0135.Text = StrConv(J0135.Text, VbStrConv.Narrow)
-        If IsDecimalText(J0135.Text) = False Then
+        If Decimal.TryParse(J0135.Text, Nothing) = False Then
             J0135.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -338,7 +338,7 @@ Partial Public Class J070211画
             J0135.Text = String.Format("{0:###,###,###,##0}", CDec(J0135.Text))
         End If
         J0136.Text = StrConv(J0136.Text, VbStrConv.Narrow)
-        If IsDecimalText(J0136.Text) = False Then
+        If Decimal.TryParse(J0136.Text, Nothing) = False Then
             J0136.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -348,7 +348,7 @@ Partial Public Class J070211画
             J0136.Text = String.Format("{0:###,###,###,##0}", CDec(J0136.Text))
         End If
         J0137.Text = StrConv(J0137.Text, VbStrConv.Narrow)
-        If IsDecimalText(J0137.Text) = False Then
+        If Decimal.TryParse(J0137.Text, Nothing) = False Then
             J0137.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -358,7 +358,7 @@ Partial Public Class J070211画
             J0137.Text = String.Format("{0:###,###,###,##0}", CDec(J0137.Text))
         End If
         J0141.Text = StrConv(J0141.Text, VbStrConv.Narrow)
-        If IsDecimalText(J0141.Text) = False Then
+        If Decimal.TryParse(J0141.Text, Nothing) = False Then
             J0141.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -368,7 +368,7 @@ Partial Public Class J070211画
             J0141.Text = String.Format("{0:###,###,###,##0}", CDec(J0141.Text))
         End If
         J0142.Text = StrConv(J0142.Text, VbStrConv.Narrow)
-        If IsDecimalText(J0142.Text) = False Then
+        If Decimal.TryParse(J0142.Text, Nothing) = False Then
             J0142.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -378,7 +378,7 @@ Partial Public Class J070211画
             J0142.Text = String.Format("{0:###,###,###,##0}", CDec(J0142.Text))
         End If
         J0145.Text = StrConv(J0145.Text, VbStrConv.Narrow)
-        If IsDecimalText(J0145.Text) = False Then
+        If Decimal.TryParse(J0145.Text, Nothing) = False Then
             J0145.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -388,7 +388,7 @@ Partial Public Class J070211画
             J0145.Text = String.Format("{0:###,###,###,##0}", CDec(J0145.Text))
         End If
         J0146.Text = StrConv(J0146.Text, VbStrConv.Narrow)
-        If IsDecimalText(J0146.Text) = False Then
+        If Decimal.TryParse(J0146.Text, Nothing) = False Then
             J0146.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -398,7 +398,7 @@ Partial Public Class J070211画
             J0146.Text = String.Format("{0:###,###,###,##0}", CDec(J0146.Text))
         End If
         J0147.Text = StrConv(J0147.Text, VbStrConv.Narrow)
-        If IsDecimalText(J0147.Text) = False Then
+        If Decimal.TryParse(J0147.Text, Nothing) = False Then
             J0147.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -408,7 +408,7 @@ Partial Public Class J070211画
             J0147.Text = String.Format("{0:###,###,###,##0}", CDec(J0147.Text))
         End If
         J0161.Text = StrConv(J0161.Text, VbStrConv.Narrow)
-        If IsDecimalText(J0161.Text) = False Then
+        If Decimal.TryParse(J0161.Text, Nothing) = False Then
             J0161.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -418,7 +418,7 @@ Partial Public Class J070211画
             J0161.Text = String.Format("{0:###,###,###,##0}", CDec(J0161.Text))
         End If
         J0162.Text = StrConv(J0162.Text, VbStrConv.Narrow)
-        If IsDecimalText(J0162.Text) = False Then
+        If Decimal.TryParse(J0162.Text, Nothing) = False Then
             J0162.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -428,7 +428,7 @@ Partial Public Class J070211画
             J0162.Text = String.Format("{0:###,###,###,##0}", CDec(J0162.Text))
         End If
         J0165.Text = StrConv(J0165.Text, VbStrConv.Narrow)
-        If IsDecimalText(J0165.Text) = False Then
+        If Decimal.TryParse(J0165.Text, Nothing) = False Then
             J0165.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -438,7 +438,7 @@ Partial Public Class J070211画
             J0165.Text = String.Format("{0:###,###,###,##0}", CDec(J0165.Text))
         End If
         J0166.Text = StrConv(J0166.Text, VbStrConv.Narrow)
-        If IsDecimalText(J0166.Text) = False Then
+        If Decimal.TryParse(J0166.Text, Nothing) = False Then
             J0166.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -448,7 +448,7 @@ Partial Public Class J070211画
             J0166.Text = String.Format("{0:###,###,###,##0}", CDec(J0166.Text))
         End If
         J0167.Text = StrConv(J0167.Text, VbStrConv.Narrow)
-        If IsDecimalText(J0167.Text) = False Then
+        If Decimal.TryParse(J0167.Text, Nothing) = False Then
             J0167.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -458,7 +458,7 @@ Partial Public Class J070211画
             J0167.Text = String.Format("{0:###,###,###,##0}", CDec(J0167.Text))
         End If
         J0171.Text = StrConv(J0171.Text, VbStrConv.Narrow)
-        If IsDecimalText(J0171.Text) = False Then
+        If Decimal.TryParse(J0171.Text, Nothing) = False Then
             J0171.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -468,7 +468,7 @@ Partial Public Class J070211画
             J0171.Text = String.Format("{0:###,###,###,##0}", CDec(J0171.Text))
         End If
         J0172.Text = StrConv(J0172.Text, VbStrConv.Narrow)
-        If IsDecimalText(J0172.Text) = False Then
+        If Decimal.TryParse(J0172.Text, Nothing) = False Then
             J0172.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -478,7 +478,7 @@ Partial Public Class J070211画
             J0172.Text = String.Format("{0:###,###,###,##0}", CDec(J0172.Text))
         End If
         J0175.Text = StrConv(J0175.Text, VbStrConv.Narrow)
-        If IsDecimalText(J0175.Text) = False Then
+        If Decimal.TryParse(J0175.Text, Nothing) = False Then
             J0175.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -488,7 +488,7 @@ Partial Public Class J070211画
             J0175.Text = String.Format("{0:###,###,###,##0}", CDec(J0175.Text))
         End If
         J0176.Text = StrConv(J0176.Text, VbStrConv.Narrow)
-        If IsDecimalText(J0176.Text) = False Then
+        If Decimal.TryParse(J0176.Text, Nothing) = False Then
             J0176.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -498,7 +498,7 @@ Partial Public Class J070211画
             J0176.Text = String.Format("{0:###,###,###,##0}", CDec(J0176.Text))
         End If
         J0177.Text = StrConv(J0177.Text, VbStrConv.Narrow)
-        If IsDecimalText(J0177.Text) = False Then
+        If Decimal.TryParse(J0177.Text, Nothing) = False Then
             J0177.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -518,11 +518,6 @@ Partial Public Class J070211画
         Else
             Gamen_Check = True
         End If
-    End Function
-
-    Private Function IsDecimalText(ByVal value As String) As Boolean
-        Dim parsed As Decimal
-        Return Decimal.TryParse(value, parsed)
     End Function
 
 End Class

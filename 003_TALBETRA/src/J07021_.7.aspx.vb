@@ -20,15 +20,15 @@ Partial Public Class J07021画
         ' FocusK is set only at the same time Focus becomes True, so it is never Nothing when
         ' Focus is True.
         Dim FocusK As TextBox = Nothing
-        ' The conversion to half-width must come before IsDecimalText and Decimal.Parse, so full-width
+        ' The conversion to half-width must come before Decimal.TryParse and Decimal.Parse, so full-width
         ' digits and commas typed with an IME are read as numbers. For example, "１２３４５" becomes
         ' "12345" and is then shown as "12,345".
         J0011.Text = StrConv(J0011.Text, VbStrConv.Narrow) ' 半角変換
-        ' IsDecimalText and Decimal.Parse both accept group separators, so text this method has
+        ' Decimal.TryParse and Decimal.Parse both accept group separators, so text this method has
         ' already formatted, such as "12,345", passes again unchanged. That keeps repeated checks
         ' stable.
-        If Not IsDecimalText(J0011.Text) Then
-            ' IsDecimalText("") is False, so a blank field is also treated as bad: it is set to "0"
+        If Not Decimal.TryParse(J0011.Text, Nothing) Then
+            ' Decimal.TryParse("") is False, so a blank field is also treated as bad: it is set to "0"
             ' and counts as the first failure if it comes first. The "0" written here is itself
             ' numeric, so if the user saves again without editing, the field passes and is
             ' formatted as "0".
@@ -49,7 +49,7 @@ Partial Public Class J07021画
         ' Every field repeats the same three steps: convert, test, then zero or format. Keep the
         ' blocks identical so all fields follow the same rules.
         J0012.Text = StrConv(J0012.Text, VbStrConv.Narrow) ' 半角変換
-        If Not IsDecimalText(J0012.Text) Then
+        If Not Decimal.TryParse(J0012.Text, Nothing) Then
             J0012.Text = 0
             If Focus = False Then
                 Focus = True
@@ -59,7 +59,7 @@ Partial Public Class J07021画
             J0012.Text = String.Format("{0:###,###,###,##0}", CDec(J0012.Text))
         End If
         J0015.Text = StrConv(J0015.Text, VbStrConv.Narrow) ' 半角変換
-        If Not IsDecimalText(J0015.Text) Then
+        If Not Decimal.TryParse(J0015.Text, Nothing) Then
             J0015.Text = 0
             If Focus = False Then
                 Focus = True
@@ -69,7 +69,7 @@ Partial Public Class J07021画
             J0015.Text = String.Format("{0:###,###,###,##0}", CDec(J0015.Text))
         End If
         J0016.Text = StrConv(J0016.Text, VbStrConv.Narrow) ' 半角変換
-        If Not IsDecimalText(J0016.Text) Then
+        If Not Decimal.TryParse(J0016.Text, Nothing) Then
             J0016.Text = 0
             If Focus = False Then
                 Focus = True
@@ -79,7 +79,7 @@ Partial Public Class J07021画
             J0016.Text = String.Format("{0:###,###,###,##0}", CDec(J0016.Text))
         End If
         J0017.Text = StrConv(J0017.Text, VbStrConv.Narrow) ' 半角変換
-        If Not IsDecimalText(J0017.Text) Then
+        If Not Decimal.TryParse(J0017.Text, Nothing) Then
             J0017.Text = 0
             If Focus = False Then
                 Focus = True
@@ -89,7 +89,7 @@ Partial Public Class J07021画
             J0017.Text = String.Format("{0:###,###,###,##0}", CDec(J0017.Text))
         End If
         J0031.Text = StrConv(J0031.Text, VbStrConv.Narrow) ' 半角変換
-        If Not IsDecimalText(J0031.Text) Then
+        If Not Decimal.TryParse(J0031.Text, Nothing) Then
             J0031.Text = 0
             If Focus = False Then
                 Focus = True
@@ -99,7 +99,7 @@ Partial Public Class J07021画
             J0031.Text = String.Format("{0:###,###,###,##0}", CDec(J0031.Text))
         End If
         J0032.Text = StrConv(J0032.Text, VbStrConv.Narrow) ' 半角変換
-        If Not IsDecimalText(J0032.Text) Then
+        If Not Decimal.TryParse(J0032.Text, Nothing) Then
             J0032.Text = 0
             If Focus = False Then
                 Focus = True
@@ -109,7 +109,7 @@ Partial Public Class J07021画
             J0032.Text = String.Format("{0:###,###,###,##0}", CDec(J0032.Text))
         End If
         J0035.Text = StrConv(J0035.Text, VbStrConv.Narrow) ' 半角変換
-        If Not IsDecimalText(J0035.Text) Then
+        If Not Decimal.TryParse(J0035.Text, Nothing) Then
             J0035.Text = 0
             If Focus = False Then
                 Focus = True
@@ -119,7 +119,7 @@ Partial Public Class J07021画
             J0035.Text = String.Format("{0:###,###,###,##0}", CDec(J0035.Text))
         End If
         J0036.Text = StrConv(J0036.Text, VbStrConv.Narrow) ' 半角変換
-        If Not IsDecimalText(J0036.Text) Then
+        If Not Decimal.TryParse(J0036.Text, Nothing) Then
             J0036.Text = 0
             If Focus = False Then
                 Focus = True
@@ -129,7 +129,7 @@ Partial Public Class J07021画
             J0036.Text = String.Format("{0:###,###,###,##0}", CDec(J0036.Text))
         End If
         J0037.Text = StrConv(J0037.Text, VbStrConv.Narrow) ' 半角変換
-        If Not IsDecimalText(J0037.Text) Then
+        If Not Decimal.TryParse(J0037.Text, Nothing) Then
             J0037.Text = 0
             If Focus = False Then
                 Focus = True
@@ -139,7 +139,7 @@ Partial Public Class J07021画
             J0037.Text = String.Format("{0:###,###,###,##0}", CDec(J0037.Text))
         End If
         J0051.Text = StrConv(J0051.Text, VbStrConv.Narrow) ' 半角変換
-        If Not IsDecimalText(J0051.Text) Then
+        If Not Decimal.TryParse(J0051.Text, Nothing) Then
             J0051.Text = 0
             If Focus = False Then
                 Focus = True
@@ -149,7 +149,7 @@ Partial Public Class J07021画
             J0051.Text = String.Format("{0:###,###,###,##0}", CDec(J0051.Text))
         End If
         J0052.Text = StrConv(J0052.Text, VbStrConv.Narrow) ' 半角変換
-        If Not IsDecimalText(J0052.Text) Then
+        If Not Decimal.TryParse(J0052.Text, Nothing) Then
             J0052.Text = 0
             If Focus = False Then
                 Focus = True
@@ -159,7 +159,7 @@ Partial Public Class J07021画
             J0052.Text = String.Format("{0:###,###,###,##0}", CDec(J0052.Text))
         End If
         J0055.Text = StrConv(J0055.Text, VbStrConv.Narrow) ' 半角変換
-        If Not IsDecimalText(J0055.Text) Then
+        If Not Decimal.TryParse(J0055.Text, Nothing) Then
             J0055.Text = 0
             If Focus = False Then
                 Focus = True
@@ -169,7 +169,7 @@ Partial Public Class J07021画
             J0055.Text = String.Format("{0:###,###,###,##0}", CDec(J0055.Text))
         End If
         J0056.Text = StrConv(J0056.Text, VbStrConv.Narrow) ' 半角変換
-        If Not IsDecimalText(J0056.Text) Then
+        If Not Decimal.TryParse(J0056.Text, Nothing) Then
             J0056.Text = 0
             If Focus = False Then
                 Focus = True
@@ -179,7 +179,7 @@ Partial Public Class J07021画
             J0056.Text = String.Format("{0:###,###,###,##0}", CDec(J0056.Text))
         End If
         J0057.Text = StrConv(J0057.Text, VbStrConv.Narrow) ' 半角変換
-        If Not IsDecimalText(J0057.Text) Then
+        If Not Decimal.TryParse(J0057.Text, Nothing) Then
             J0057.Text = 0
             If Focus = False Then
                 Focus = True
@@ -189,7 +189,7 @@ Partial Public Class J07021画
             J0057.Text = String.Format("{0:###,###,###,##0}", CDec(J0057.Text))
         End If
         J0071.Text = StrConv(J0071.Text, VbStrConv.Narrow) ' 半角変換
-        If Not IsDecimalText(J0071.Text) Then
+        If Not Decimal.TryParse(J0071.Text, Nothing) Then
             J0071.Text = 0
             If Focus = False Then
                 Focus = True
@@ -199,7 +199,7 @@ Partial Public Class J07021画
             J0071.Text = String.Format("{0:###,###,###,##0}", CDec(J0071.Text))
         End If
         J0072.Text = StrConv(J0072.Text, VbStrConv.Narrow) ' 半角変換
-        If Not IsDecimalText(J0072.Text) Then
+        If Not Decimal.TryParse(J0072.Text, Nothing) Then
             J0072.Text = 0
             If Focus = False Then
                 Focus = True
@@ -209,7 +209,7 @@ Partial Public Class J07021画
             J0072.Text = String.Format("{0:###,###,###,##0}", CDec(J0072.Text))
         End If
         J0075.Text = StrConv(J0075.Text, VbStrConv.Narrow) ' 半角変換
-        If Not IsDecimalText(J0075.Text) Then
+        If Not Decimal.TryParse(J0075.Text, Nothing) Then
             J0075.Text = 0
             If Focus = False Then
                 Focus = True
@@ -219,7 +219,7 @@ Partial Public Class J07021画
             J0075.Text = String.Format("{0:###,###,###,##0}", CDec(J0075.Text))
         End If
         J0076.Text = StrConv(J0076.Text, VbStrConv.Narrow) ' 半角変換
-        If Not IsDecimalText(J0076.Text) Then
+        If Not Decimal.TryParse(J0076.Text, Nothing) Then
             J0076.Text = 0
             If Focus = False Then
                 Focus = True
@@ -229,7 +229,7 @@ Partial Public Class J07021画
             J0076.Text = String.Format("{0:###,###,###,##0}", CDec(J0076.Text))
         End If
         J0091.Text = StrConv(J0091.Text, VbStrConv.Narrow) ' 半角変換
-        If Not IsDecimalText(J0091.Text) Then
+        If Not Decimal.TryParse(J0091.Text, Nothing) Then
             J0091.Text = 0
             If Focus = False Then
                 Focus = True
@@ -239,7 +239,7 @@ Partial Public Class J07021画
             J0091.Text = String.Format("{0:###,###,###,##0}", CDec(J0091.Text))
         End If
         J0092.Text = StrConv(J0092.Text, VbStrConv.Narrow) ' 半角変換
-        If Not IsDecimalText(J0092.Text) Then
+        If Not Decimal.TryParse(J0092.Text, Nothing) Then
             J0092.Text = 0
             If Focus = False Then
                 Focus = True
@@ -249,7 +249,7 @@ Partial Public Class J07021画
             J0092.Text = String.Format("{0:###,###,###,##0}", CDec(J0092.Text))
         End If
         J0095.Text = StrConv(J0095.Text, VbStrConv.Narrow) ' 半角変換
-        If Not IsDecimalText(J0095.Text) Then
+        If Not Decimal.TryParse(J0095.Text, Nothing) Then
             J0095.Text = 0
             If Focus = False Then
                 Focus = True
@@ -259,7 +259,7 @@ Partial Public Class J07021画
             J0095.Text = String.Format("{0:###,###,###,##0}", CDec(J0095.Text))
         End If
         J0096.Text = StrConv(J0096.Text, VbStrConv.Narrow) ' 半角変換
-        If Not IsDecimalText(J0096.Text) Then
+        If Not Decimal.TryParse(J0096.Text, Nothing) Then
             J0096.Text = 0
             If Focus = False Then
                 Focus = True
@@ -269,7 +269,7 @@ Partial Public Class J07021画
             J0096.Text = String.Format("{0:###,###,###,##0}", CDec(J0096.Text))
         End If
         J0111.Text = StrConv(J0111.Text, VbStrConv.Narrow) ' 半角変換
-        If Not IsDecimalText(J0111.Text) Then
+        If Not Decimal.TryParse(J0111.Text, Nothing) Then
             J0111.Text = 0
             If Focus = False Then
                 Focus = True
@@ -279,7 +279,7 @@ Partial Public Class J07021画
             J0111.Text = String.Format("{0:###,###,###,##0}", CDec(J0111.Text))
         End If
         J0112.Text = StrConv(J0112.Text, VbStrConv.Narrow) ' 半角変換
-        If Not IsDecimalText(J0112.Text) Then
+        If Not Decimal.TryParse(J0112.Text, Nothing) Then
             J0112.Text = 0
             If Focus = False Then
                 Focus = True
@@ -289,7 +289,7 @@ Partial Public Class J07021画
             J0112.Text = String.Format("{0:###,###,###,##0}", CDec(J0112.Text))
         End If
         J0115.Text = StrConv(J0115.Text, VbStrConv.Narrow) ' 半角変換
-        If Not IsDecimalText(J0115.Text) Then
+        If Not Decimal.TryParse(J0115.Text, Nothing) Then
             J0115.Text = 0
             If Focus = False Then
                 Focus = True
@@ -299,7 +299,7 @@ Partial Public Class J07021画
             J0115.Text = String.Format("{0:###,###,###,##0}", CDec(J0115.Text))
         End If
         J0116.Text = StrConv(J0116.Text, VbStrConv.Narrow) ' 半角変換
-        If Not IsDecimalText(J0116.Text) Then
+        If Not Decimal.TryParse(J0116.Text, Nothing) Then
             J0116.Text = 0
             If Focus = False Then
                 Focus = True
@@ -309,7 +309,7 @@ Partial Public Class J07021画
             J0116.Text = String.Format("{0:###,###,###,##0}", CDec(J0116.Text))
         End If
         J0131.Text = StrConv(J0131.Text, VbStrConv.Narrow) ' 半角変換
-        If Not IsDecimalText(J0131.Text) Then
+        If Not Decimal.TryParse(J0131.Text, Nothing) Then
             J0131.Text = 0
             If Focus = False Then
                 Focus = True
@@ -319,7 +319,7 @@ Partial Public Class J07021画
             J0131.Text = String.Format("{0:###,###,###,##0}", CDec(J0131.Text))
         End If
         J0132.Text = StrConv(J0132.Text, VbStrConv.Narrow) ' 半角変換
-        If Not IsDecimalText(J0132.Text) Then
+        If Not Decimal.TryParse(J0132.Text, Nothing) Then
             J0132.Text = 0
             If Focus = False Then
                 Focus = True
@@ -329,7 +329,7 @@ Partial Public Class J07021画
             J0132.Text = String.Format("{0:###,###,###,##0}", CDec(J0132.Text))
         End If
         J0135.Text = StrConv(J0135.Text, VbStrConv.Narrow) ' 半角変換
-        If Not IsDecimalText(J0135.Text) Then
+        If Not Decimal.TryParse(J0135.Text, Nothing) Then
             J0135.Text = 0
             If Focus = False Then
                 Focus = True
@@ -339,7 +339,7 @@ Partial Public Class J07021画
             J0135.Text = String.Format("{0:###,###,###,##0}", CDec(J0135.Text))
         End If
         J0136.Text = StrConv(J0136.Text, VbStrConv.Narrow) ' 半角変換
-        If Not IsDecimalText(J0136.Text) Then
+        If Not Decimal.TryParse(J0136.Text, Nothing) Then
             J0136.Text = 0
             If Focus = False Then
                 Focus = True
@@ -349,7 +349,7 @@ Partial Public Class J07021画
             J0136.Text = String.Format("{0:###,###,###,##0}", CDec(J0136.Text))
         End If
         J0137.Text = StrConv(J0137.Text, VbStrConv.Narrow) ' 半角変換
-        If Not IsDecimalText(J0137.Text) Then
+        If Not Decimal.TryParse(J0137.Text, Nothing) Then
             J0137.Text = 0
             If Focus = False Then
                 Focus = True
@@ -359,7 +359,7 @@ Partial Public Class J07021画
             J0137.Text = String.Format("{0:###,###,###,##0}", CDec(J0137.Text))
         End If
         J0141.Text = StrConv(J0141.Text, VbStrConv.Narrow) ' 半角変換
-        If Not IsDecimalText(J0141.Text) Then
+        If Not Decimal.TryParse(J0141.Text, Nothing) Then
             J0141.Text = 0
             If Focus = False Then
                 Focus = True
@@ -369,7 +369,7 @@ Partial Public Class J07021画
             J0141.Text = String.Format("{0:###,###,###,##0}", CDec(J0141.Text))
         End If
         J0142.Text = StrConv(J0142.Text, VbStrConv.Narrow) ' 半角変換
-        If Not IsDecimalText(J0142.Text) Then
+        If Not Decimal.TryParse(J0142.Text, Nothing) Then
             J0142.Text = 0
             If Focus = False Then
                 Focus = True
@@ -379,7 +379,7 @@ Partial Public Class J07021画
             J0142.Text = String.Format("{0:###,###,###,##0}", CDec(J0142.Text))
         End If
         J0145.Text = StrConv(J0145.Text, VbStrConv.Narrow) ' 半角変換
-        If Not IsDecimalText(J0145.Text) Then
+        If Not Decimal.TryParse(J0145.Text, Nothing) Then
             J0145.Text = 0
             If Focus = False Then
                 Focus = True
@@ -389,7 +389,7 @@ Partial Public Class J07021画
             J0145.Text = String.Format("{0:###,###,###,##0}", CDec(J0145.Text))
         End If
         J0146.Text = StrConv(J0146.Text, VbStrConv.Narrow) ' 半角変換
-        If Not IsDecimalText(J0146.Text) Then
+        If Not Decimal.TryParse(J0146.Text, Nothing) Then
             J0146.Text = 0
             If Focus = False Then
                 Focus = True
@@ -399,7 +399,7 @@ Partial Public Class J07021画
             J0146.Text = String.Format("{0:###,###,###,##0}", CDec(J0146.Text))
         End If
         J0147.Text = StrConv(J0147.Text, VbStrConv.Narrow) ' 半角変換
-        If Not IsDecimalText(J0147.Text) Then
+        If Not Decimal.TryParse(J0147.Text, Nothing) Then
             J0147.Text = 0
             If Focus = False Then
                 Focus = True
@@ -409,7 +409,7 @@ Partial Public Class J07021画
             J0147.Text = String.Format("{0:###,###,###,##0}", CDec(J0147.Text))
         End If
         J0161.Text = StrConv(J0161.Text, VbStrConv.Narrow) ' 半角変換
-        If Not IsDecimalText(J0161.Text) Then
+        If Not Decimal.TryParse(J0161.Text, Nothing) Then
             J0161.Text = 0
             If Focus = False Then
                 Focus = True
@@ -419,7 +419,7 @@ Partial Public Class J07021画
             J0161.Text = String.Format("{0:###,###,###,##0}", CDec(J0161.Text))
         End If
         J0162.Text = StrConv(J0162.Text, VbStrConv.Narrow) ' 半角変換
-        If Not IsDecimalText(J0162.Text) Then
+        If Not Decimal.TryParse(J0162.Text, Nothing) Then
             J0162.Text = 0
             If Focus = False Then
                 Focus = True
@@ -429,7 +429,7 @@ Partial Public Class J07021画
             J0162.Text = String.Format("{0:###,###,###,##0}", CDec(J0162.Text))
         End If
         J0165.Text = StrConv(J0165.Text, VbStrConv.Narrow) ' 半角変換
-        If Not IsDecimalText(J0165.Text) Then
+        If Not Decimal.TryParse(J0165.Text, Nothing) Then
             J0165.Text = 0
             If Focus = False Then
                 Focus = True
@@ -439,7 +439,7 @@ Partial Public Class J07021画
             J0165.Text = String.Format("{0:###,###,###,##0}", CDec(J0165.Text))
         End If
         J0166.Text = StrConv(J0166.Text, VbStrConv.Narrow) ' 半角変換
-        If Not IsDecimalText(J0166.Text) Then
+        If Not Decimal.TryParse(J0166.Text, Nothing) Then
             J0166.Text = 0
             If Focus = False Then
                 Focus = True
@@ -449,7 +449,7 @@ Partial Public Class J07021画
             J0166.Text = String.Format("{0:###,###,###,##0}", CDec(J0166.Text))
         End If
         J0167.Text = StrConv(J0167.Text, VbStrConv.Narrow) ' 半角変換
-        If Not IsDecimalText(J0167.Text) Then
+        If Not Decimal.TryParse(J0167.Text, Nothing) Then
             J0167.Text = 0
             If Focus = False Then
                 Focus = True
@@ -459,7 +459,7 @@ Partial Public Class J07021画
             J0167.Text = String.Format("{0:###,###,###,##0}", CDec(J0167.Text))
         End If
         J0171.Text = StrConv(J0171.Text, VbStrConv.Narrow) ' 半角変換
-        If Not IsDecimalText(J0171.Text) Then
+        If Not Decimal.TryParse(J0171.Text, Nothing) Then
             J0171.Text = 0
             If Focus = False Then
                 Focus = True
@@ -469,7 +469,7 @@ Partial Public Class J07021画
             J0171.Text = String.Format("{0:###,###,###,##0}", CDec(J0171.Text))
         End If
         J0172.Text = StrConv(J0172.Text, VbStrConv.Narrow) ' 半角変換
-        If Not IsDecimalText(J0172.Text) Then
+        If Not Decimal.TryParse(J0172.Text, Nothing) Then
             J0172.Text = 0
             If Focus = False Then
                 Focus = True
@@ -479,7 +479,7 @@ Partial Public Class J07021画
             J0172.Text = String.Format("{0:###,###,###,##0}", CDec(J0172.Text))
         End If
         J0175.Text = StrConv(J0175.Text, VbStrConv.Narrow) ' 半角変換
-        If Not IsDecimalText(J0175.Text) Then
+        If Not Decimal.TryParse(J0175.Text, Nothing) Then
             J0175.Text = 0
             If Focus = False Then
                 Focus = True
@@ -489,7 +489,7 @@ Partial Public Class J07021画
             J0175.Text = String.Format("{0:###,###,###,##0}", CDec(J0175.Text))
         End If
         J0176.Text = StrConv(J0176.Text, VbStrConv.Narrow) ' 半角変換
-        If Not IsDecimalText(J0176.Text) Then
+        If Not Decimal.TryParse(J0176.Text, Nothing) Then
             J0176.Text = 0
             If Focus = False Then
                 Focus = True
@@ -499,7 +499,7 @@ Partial Public Class J07021画
             J0176.Text = String.Format("{0:###,###,###,##0}", CDec(J0176.Text))
         End If
         J0177.Text = StrConv(J0177.Text, VbStrConv.Narrow) ' 半角変換
-        If Not IsDecimalText(J0177.Text) Then
+        If Not Decimal.TryParse(J0177.Text, Nothing) Then
             J0177.Text = 0
             If Focus = False Then
                 Focus = True
@@ -520,11 +520,6 @@ Partial Public Class J07021画
             Gamen_Check = True
         End If
 
-    End Function
-
-    Private Function IsDecimalText(ByVal s As String) As Boolean
-        Dim d As Decimal
-        Return Decimal.TryParse(s, d)
     End Function
 
 #End Region

@@ -21,7 +21,7 @@ Partial Public Class J07022画
         ' An empty box is not numeric, so a blank field counts as an error and is set to 0. Text
         ' with grouping commas passes, so a value this method already formatted on an earlier
         ' postback checks cleanly again.
-        If Not (IsDecimalText(J0011.Text)) Then
+        If Not (Decimal.TryParse(J0011.Text, Nothing)) Then
             ' The typed entry is thrown away, and "0" looks the same as a real zero. On the next
             ' postback the 0 passes, so resubmitting without editing accepts zero for this field.
             J0011.Text = CStr(0)
@@ -45,7 +45,7 @@ Partial Public Class J07022画
         ' above and its own block here. Place the block according to which field should take focus
         ' first.
         J0012.Text = StrConv(J0012.Text, VbStrConv.Narrow)
-        If Not (IsDecimalText(J0012.Text)) Then
+        If Not (Decimal.TryParse(J0012.Text, Nothing)) Then
             J0012.Text = CStr(0)
             '呼び出し元コントロールの設定
             If Err_Flag = False Then
@@ -57,7 +57,7 @@ Partial Public Class J07022画
         End If
 
         J0015.Text = StrConv(J0015.Text, VbStrConv.Narrow)
-        If Not (IsDecimalText(J0015.Text)) Then
+        If Not (Decimal.TryParse(J0015.Text, Nothing)) Then
             J0015.Text = CStr(0)
             '呼び出し元コントロールの設定
             If Err_Flag = False Then
@@ -68,7 +68,7 @@ Partial Public Class J07022画
             J0015.Text = String.Format("{0:###,###,###,##0}", CDec(J0015.Text))
         End If
         J0016.Text = StrConv(J0016.Text, VbStrConv.Narrow)
-        If Not (IsDecimalText(J0016.Text)) Then
+        If Not (Decimal.TryParse(J0016.Text, Nothing)) Then
             J0016.Text = CStr(0)
             '呼び出し元コントロールの設定
             If Err_Flag = False Then
@@ -79,7 +79,7 @@ Partial Public Class J07022画
             J0016.Text = String.Format("{0:###,###,###,##0}", CDec(J0016.Text))
         End If
         J0017.Text = StrConv(J0017.Text, VbStrConv.Narrow)
-        If Not (IsDecimalText(J0017.Text)) Then
+        If Not (Decimal.TryParse(J0017.Text, Nothing)) Then
             J0017.Text = CStr(0)
             '呼び出し元コントロールの設定
             If Err_Flag = False Then
@@ -91,7 +91,7 @@ Partial Public Class J07022画
         End If
 
         J0031.Text = StrConv(J0031.Text, VbStrConv.Narrow)
-        If Not (IsDecimalText(J0031.Text)) Then
+        If Not (Decimal.TryParse(J0031.Text, Nothing)) Then
             J0031.Text = CStr(0)
             '呼び出し元コントロールの設定
             If Err_Flag = False Then
@@ -102,7 +102,7 @@ Partial Public Class J07022画
             J0031.Text = String.Format("{0:###,###,###,##0}", CDec(J0031.Text))
         End If
         J0032.Text = StrConv(J0032.Text, VbStrConv.Narrow)
-        If Not (IsDecimalText(J0032.Text)) Then
+        If Not (Decimal.TryParse(J0032.Text, Nothing)) Then
             J0032.Text = CStr(0)
             '呼び出し元コントロールの設定
             If Err_Flag = False Then
@@ -113,7 +113,7 @@ Partial Public Class J07022画
             J0032.Text = String.Format("{0:###,###,###,##0}", CDec(J0032.Text))
         End If
         J0035.Text = StrConv(J0035.Text, VbStrConv.Narrow)
-        If Not (IsDecimalText(J0035.Text)) Then
+        If Not (Decimal.TryParse(J0035.Text, Nothing)) Then
             J0035.Text = CStr(0)
             '呼び出し元コントロールの設定
             If Err_Flag = False Then
@@ -124,7 +124,7 @@ Partial Public Class J07022画
             J0035.Text = String.Format("{0:###,###,###,##0}", CDec(J0035.Text))
         End If
         J0036.Text = StrConv(J0036.Text, VbStrConv.Narrow)
-        If Not (IsDecimalText(J0036.Text)) Then
+        If Not (Decimal.TryParse(J0036.Text, Nothing)) Then
             J0036.Text = CStr(0)
             '呼び出し元コントロールの設定
             If Err_Flag = False Then
@@ -135,7 +135,7 @@ Partial Public Class J07022画
             J0036.Text = String.Format("{0:###,###,###,##0}", CDec(J0036.Text))
         End If
         J0037.Text = StrConv(J0037.Text, VbStrConv.Narrow)
-        If Not (IsDecimalText(J0037.Text)) Then
+        If Not (Decimal.TryParse(J0037.Text, Nothing)) Then
             J0037.Text = CStr(0)
             '呼び出し元コントロールの設定
             If Err_Flag = False Then
@@ -147,7 +147,7 @@ Partial Public Class J07022画
         End If
 
         J0051.Text = StrConv(J0051.Text, VbStrConv.Narrow)
-        If Not (IsDecimalText(J0051.Text)) Then
+        If Not (Decimal.TryParse(J0051.Text, Nothing)) Then
             J0051.Text = CStr(0)
             '呼び出し元コントロールの設定
             If Err_Flag = False Then
@@ -158,7 +158,7 @@ Partial Public Class J07022画
             J0051.Text = String.Format("{0:###,###,###,##0}", CDec(J0051.Text))
         End If
         J0052.Text = StrConv(J0052.Text, VbStrConv.Narrow)
-        If Not (IsDecimalText(J0052.Text)) Then
+        If Not (Decimal.TryParse(J0052.Text, Nothing)) Then
             J0052.Text = CStr(0)
             '呼び出し元コントロールの設定
             If Err_Flag = False Then
@@ -169,7 +169,7 @@ Partial Public Class J07022画
             J0052.Text = String.Format("{0:###,###,###,##0}", CDec(J0052.Text))
         End If
         J0055.Text = StrConv(J0055.Text, VbStrConv.Narrow)
-        If Not (IsDecimalText(J0055.Text)) Then
+        If Not (Decimal.TryParse(J0055.Text, Nothing)) Then
             J0055.Text = CStr(0)
             '呼び出し元コントロールの設定
             If Err_Flag = False Then
@@ -180,7 +180,7 @@ Partial Public Class J07022画
             J0055.Text = String.Format("{0:###,###,###,##0}", CDec(J0055.Text))
         End If
         J0056.Text = StrConv(J0056.Text, VbStrConv.Narrow)
-        If Not (IsDecimalText(J0056.Text)) Then
+        If Not (Decimal.TryParse(J0056.Text, Nothing)) Then
             J0056.Text = CStr(0)
             '呼び出し元コントロールの設定
             If Err_Flag = False Then
@@ -191,7 +191,7 @@ Partial Public Class J07022画
             J0056.Text = String.Format("{0:###,###,###,##0}", CDec(J0056.Text))
         End If
         J0057.Text = StrConv(J0057.Text, VbStrConv.Narrow)
-        If Not (IsDecimalText(J0057.Text)) Then
+        If Not (Decimal.TryParse(J0057.Text, Nothing)) Then
             J0057.Text = CStr(0)
             '呼び出し元コントロールの設定
             If Err_Flag = False Then
@@ -203,7 +203,7 @@ Partial Public Class J07022画
         End If
 
         J0071.Text = StrConv(J0071.Text, VbStrConv.Narrow)
-        If Not (IsDecimalText(J0071.Text)) Then
+        If Not (Decimal.TryParse(J0071.Text, Nothing)) Then
             J0071.Text = CStr(0)
             '呼び出し元コントロールの設定
             If Err_Flag = False Then
@@ -214,7 +214,7 @@ Partial Public Class J07022画
             J0071.Text = String.Format("{0:###,###,###,##0}", CDec(J0071.Text))
         End If
         J0072.Text = StrConv(J0072.Text, VbStrConv.Narrow)
-        If Not (IsDecimalText(J0072.Text)) Then
+        If Not (Decimal.TryParse(J0072.Text, Nothing)) Then
             J0072.Text = CStr(0)
             '呼び出し元コントロールの設定
             If Err_Flag = False Then
@@ -225,7 +225,7 @@ Partial Public Class J07022画
             J0072.Text = String.Format("{0:###,###,###,##0}", CDec(J0072.Text))
         End If
         J0075.Text = StrConv(J0075.Text, VbStrConv.Narrow)
-        If Not (IsDecimalText(J0075.Text)) Then
+        If Not (Decimal.TryParse(J0075.Text, Nothing)) Then
             J0075.Text = CStr(0)
             '呼び出し元コントロールの設定
             If Err_Flag = False Then
@@ -236,7 +236,7 @@ Partial Public Class J07022画
             J0075.Text = String.Format("{0:###,###,###,##0}", CDec(J0075.Text))
         End If
         J0076.Text = StrConv(J0076.Text, VbStrConv.Narrow)
-        If Not (IsDecimalText(J0076.Text)) Then
+        If Not (Decimal.TryParse(J0076.Text, Nothing)) Then
             J0076.Text = CStr(0)
             '呼び出し元コントロールの設定
             If Err_Flag = False Then
@@ -248,7 +248,7 @@ Partial Public Class J07022画
         End If
 
         J0091.Text = StrConv(J0091.Text, VbStrConv.Narrow)
-        If Not (IsDecimalText(J0091.Text)) Then
+        If Not (Decimal.TryParse(J0091.Text, Nothing)) Then
             J0091.Text = CStr(0)
             '呼び出し元コントロールの設定
             If Err_Flag = False Then
@@ -259,7 +259,7 @@ Partial Public Class J07022画
             J0091.Text = String.Format("{0:###,###,###,##0}", CDec(J0091.Text))
         End If
         J0092.Text = StrConv(J0092.Text, VbStrConv.Narrow)
-        If Not (IsDecimalText(J0092.Text)) Then
+        If Not (Decimal.TryParse(J0092.Text, Nothing)) Then
             J0092.Text = CStr(0)
             '呼び出し元コントロールの設定
             If Err_Flag = False Then
@@ -270,7 +270,7 @@ Partial Public Class J07022画
             J0092.Text = String.Format("{0:###,###,###,##0}", CDec(J0092.Text))
         End If
         J0095.Text = StrConv(J0095.Text, VbStrConv.Narrow)
-        If Not (IsDecimalText(J0095.Text)) Then
+        If Not (Decimal.TryParse(J0095.Text, Nothing)) Then
             J0095.Text = CStr(0)
             '呼び出し元コントロールの設定
             If Err_Flag = False Then
@@ -281,7 +281,7 @@ Partial Public Class J07022画
             J0095.Text = String.Format("{0:###,###,###,##0}", CDec(J0095.Text))
         End If
         J0096.Text = StrConv(J0096.Text, VbStrConv.Narrow)
-        If Not (IsDecimalText(J0096.Text)) Then
+        If Not (Decimal.TryParse(J0096.Text, Nothing)) Then
             J0096.Text = CStr(0)
             '呼び出し元コントロールの設定
             If Err_Flag = False Then
@@ -294,7 +294,7 @@ Partial Public Class J07022画
 
 
         J0111.Text = StrConv(J0111.Text, VbStrConv.Narrow)
-        If Not (IsDecimalText(J0111.Text)) Then
+        If Not (Decimal.TryParse(J0111.Text, Nothing)) Then
             J0111.Text = CStr(0)
             '呼び出し元コントロールの設定
             If Err_Flag = False Then
@@ -305,7 +305,7 @@ Partial Public Class J07022画
             J0111.Text = String.Format("{0:###,###,###,##0}", CDec(J0111.Text))
         End If
         J0112.Text = StrConv(J0112.Text, VbStrConv.Narrow)
-        If Not (IsDecimalText(J0112.Text)) Then
+        If Not (Decimal.TryParse(J0112.Text, Nothing)) Then
             J0112.Text = CStr(0)
             '呼び出し元コントロールの設定
             If Err_Flag = False Then
@@ -316,7 +316,7 @@ Partial Public Class J07022画
             J0112.Text = String.Format("{0:###,###,###,##0}", CDec(J0112.Text))
         End If
         J0115.Text = StrConv(J0115.Text, VbStrConv.Narrow)
-        If Not (IsDecimalText(J0115.Text)) Then
+        If Not (Decimal.TryParse(J0115.Text, Nothing)) Then
             J0115.Text = CStr(0)
             '呼び出し元コントロールの設定
             If Err_Flag = False Then
@@ -327,7 +327,7 @@ Partial Public Class J07022画
             J0115.Text = String.Format("{0:###,###,###,##0}", CDec(J0115.Text))
         End If
         J0116.Text = StrConv(J0116.Text, VbStrConv.Narrow)
-        If Not (IsDecimalText(J0116.Text)) Then
+        If Not (Decimal.TryParse(J0116.Text, Nothing)) Then
             J0116.Text = CStr(0)
             '呼び出し元コントロールの設定
             If Err_Flag = False Then
@@ -339,7 +339,7 @@ Partial Public Class J07022画
         End If
 
         J0131.Text = StrConv(J0131.Text, VbStrConv.Narrow)
-        If Not (IsDecimalText(J0131.Text)) Then
+        If Not (Decimal.TryParse(J0131.Text, Nothing)) Then
             J0131.Text = CStr(0)
             '呼び出し元コントロールの設定
             If Err_Flag = False Then
@@ -350,7 +350,7 @@ Partial Public Class J07022画
             J0131.Text = String.Format("{0:###,###,###,##0}", CDec(J0131.Text))
         End If
         J0132.Text = StrConv(J0132.Text, VbStrConv.Narrow)
-        If Not (IsDecimalText(J0132.Text)) Then
+        If Not (Decimal.TryParse(J0132.Text, Nothing)) Then
             J0132.Text = CStr(0)
             '呼び出し元コントロールの設定
             If Err_Flag = False Then
@@ -361,7 +361,7 @@ Partial Public Class J07022画
             J0132.Text = String.Format("{0:###,###,###,##0}", CDec(J0132.Text))
         End If
         J0135.Text = StrConv(J0135.Text, VbStrConv.Narrow)
-        If Not (IsDecimalText(J0135.Text)) Then
+        If Not (Decimal.TryParse(J0135.Text, Nothing)) Then
             J0135.Text = CStr(0)
             '呼び出し元コントロールの設定
             If Err_Flag = False Then
@@ -372,7 +372,7 @@ Partial Public Class J07022画
             J0135.Text = String.Format("{0:###,###,###,##0}", CDec(J0135.Text))
         End If
         J0136.Text = StrConv(J0136.Text, VbStrConv.Narrow)
-        If Not (IsDecimalText(J0136.Text)) Then
+        If Not (Decimal.TryParse(J0136.Text, Nothing)) Then
             J0136.Text = CStr(0)
             '呼び出し元コントロールの設定
             If Err_Flag = False Then
@@ -383,7 +383,7 @@ Partial Public Class J07022画
             J0136.Text = String.Format("{0:###,###,###,##0}", CDec(J0136.Text))
         End If
         J0137.Text = StrConv(J0137.Text, VbStrConv.Narrow)
-        If Not (IsDecimalText(J0137.Text)) Then
+        If Not (Decimal.TryParse(J0137.Text, Nothing)) Then
             J0137.Text = CStr(0)
             '呼び出し元コントロールの設定
             If Err_Flag = False Then
@@ -395,7 +395,7 @@ Partial Public Class J07022画
         End If
 
         J0141.Text = StrConv(J0141.Text, VbStrConv.Narrow)
-        If Not (IsDecimalText(J0141.Text)) Then
+        If Not (Decimal.TryParse(J0141.Text, Nothing)) Then
             J0141.Text = CStr(0)
             '呼び出し元コントロールの設定
             If Err_Flag = False Then
@@ -406,7 +406,7 @@ Partial Public Class J07022画
             J0141.Text = String.Format("{0:###,###,###,##0}", CDec(J0141.Text))
         End If
         J0142.Text = StrConv(J0142.Text, VbStrConv.Narrow)
-        If Not (IsDecimalText(J0142.Text)) Then
+        If Not (Decimal.TryParse(J0142.Text, Nothing)) Then
             J0142.Text = CStr(0)
             '呼び出し元コントロールの設定
             If Err_Flag = False Then
@@ -417,7 +417,7 @@ Partial Public Class J07022画
             J0142.Text = String.Format("{0:###,###,###,##0}", CDec(J0142.Text))
         End If
         J0145.Text = StrConv(J0145.Text, VbStrConv.Narrow)
-        If Not (IsDecimalText(J0145.Text)) Then
+        If Not (Decimal.TryParse(J0145.Text, Nothing)) Then
             J0145.Text = CStr(0)
             '呼び出し元コントロールの設定
             If Err_Flag = False Then
@@ -428,7 +428,7 @@ Partial Public Class J07022画
             J0145.Text = String.Format("{0:###,###,###,##0}", CDec(J0145.Text))
         End If
         J0146.Text = StrConv(J0146.Text, VbStrConv.Narrow)
-        If Not (IsDecimalText(J0146.Text)) Then
+        If Not (Decimal.TryParse(J0146.Text, Nothing)) Then
             J0146.Text = CStr(0)
             '呼び出し元コントロールの設定
             If Err_Flag = False Then
@@ -439,7 +439,7 @@ Partial Public Class J07022画
             J0146.Text = String.Format("{0:###,###,###,##0}", CDec(J0146.Text))
         End If
         J0147.Text = StrConv(J0147.Text, VbStrConv.Narrow)
-        If Not (IsDecimalText(J0147.Text)) Then
+        If Not (Decimal.TryParse(J0147.Text, Nothing)) Then
             J0147.Text = CStr(0)
             '呼び出し元コントロールの設定
             If Err_Flag = False Then
@@ -452,7 +452,7 @@ Partial Public Class J07022画
 
 
         J0161.Text = StrConv(J0161.Text, VbStrConv.Narrow)
-        If Not (IsDecimalText(J0161.Text)) Then
+        If Not (Decimal.TryParse(J0161.Text, Nothing)) Then
             J0161.Text = CStr(0)
             '呼び出し元コントロールの設定
             If Err_Flag = False Then
@@ -463,7 +463,7 @@ Partial Public Class J07022画
             J0161.Text = String.Format("{0:###,###,###,##0}", CDec(J0161.Text))
         End If
         J0162.Text = StrConv(J0162.Text, VbStrConv.Narrow)
-        If Not (IsDecimalText(J0162.Text)) Then
+        If Not (Decimal.TryParse(J0162.Text, Nothing)) Then
             J0162.Text = CStr(0)
             '呼び出し元コントロールの設定
             If Err_Flag = False Then
@@ -474,7 +474,7 @@ Partial Public Class J07022画
             J0162.Text = String.Format("{0:###,###,###,##0}", CDec(J0162.Text))
         End If
         J0165.Text = StrConv(J0165.Text, VbStrConv.Narrow)
-        If Not (IsDecimalText(J0165.Text)) Then
+        If Not (Decimal.TryParse(J0165.Text, Nothing)) Then
             J0165.Text = CStr(0)
             '呼び出し元コントロールの設定
             If Err_Flag = False Then
@@ -485,7 +485,7 @@ Partial Public Class J07022画
             J0165.Text = String.Format("{0:###,###,###,##0}", CDec(J0165.Text))
         End If
         J0166.Text = StrConv(J0166.Text, VbStrConv.Narrow)
-        If Not (IsDecimalText(J0166.Text)) Then
+        If Not (Decimal.TryParse(J0166.Text, Nothing)) Then
             J0166.Text = CStr(0)
             '呼び出し元コントロールの設定
             If Err_Flag = False Then
@@ -496,7 +496,7 @@ Partial Public Class J07022画
             J0166.Text = String.Format("{0:###,###,###,##0}", CDec(J0166.Text))
         End If
         J0167.Text = StrConv(J0167.Text, VbStrConv.Narrow)
-        If Not (IsDecimalText(J0167.Text)) Then
+        If Not (Decimal.TryParse(J0167.Text, Nothing)) Then
             J0167.Text = CStr(0)
             '呼び出し元コントロールの設定
             If Err_Flag = False Then
@@ -509,7 +509,7 @@ Partial Public Class J07022画
 
 
         J0171.Text = StrConv(J0171.Text, VbStrConv.Narrow)
-        If Not (IsDecimalText(J0171.Text)) Then
+        If Not (Decimal.TryParse(J0171.Text, Nothing)) Then
             J0171.Text = CStr(0)
             '呼び出し元コントロールの設定
             If Err_Flag = False Then
@@ -520,7 +520,7 @@ Partial Public Class J07022画
             J0171.Text = String.Format("{0:###,###,###,##0}", CDec(J0171.Text))
         End If
         J0172.Text = StrConv(J0172.Text, VbStrConv.Narrow)
-        If Not (IsDecimalText(J0172.Text)) Then
+        If Not (Decimal.TryParse(J0172.Text, Nothing)) Then
             J0172.Text = CStr(0)
             '呼び出し元コントロールの設定
             If Err_Flag = False Then
@@ -531,7 +531,7 @@ Partial Public Class J07022画
             J0172.Text = String.Format("{0:###,###,###,##0}", CDec(J0172.Text))
         End If
         J0175.Text = StrConv(J0175.Text, VbStrConv.Narrow)
-        If Not (IsDecimalText(J0175.Text)) Then
+        If Not (Decimal.TryParse(J0175.Text, Nothing)) Then
             J0175.Text = CStr(0)
             '呼び出し元コントロールの設定
             If Err_Flag = False Then
@@ -542,7 +542,7 @@ Partial Public Class J07022画
             J0175.Text = String.Format("{0:###,###,###,##0}", CDec(J0175.Text))
         End If
         J0176.Text = StrConv(J0176.Text, VbStrConv.Narrow)
-        If Not (IsDecimalText(J0176.Text)) Then
+        If Not (Decimal.TryParse(J0176.Text, Nothing)) Then
             J0176.Text = CStr(0)
             '呼び出し元コントロールの設定
             If Err_Flag = False Then
@@ -553,7 +553,7 @@ Partial Public Class J07022画
             J0176.Text = String.Format("{0:###,###,###,##0}", CDec(J0176.Text))
         End If
         J0177.Text = StrConv(J0177.Text, VbStrConv.Narrow)
-        If Not (IsDecimalText(J0177.Text)) Then
+        If Not (Decimal.TryParse(J0177.Text, Nothing)) Then
             J0177.Text = CStr(0)
             '呼び出し元コントロールの設定
             If Err_Flag = False Then
@@ -584,12 +584,6 @@ Partial Public Class J07022画
         ' failed.
         Gamen_Check = Result
 
-    End Function
-
-    ' 入力値が Decimal として解釈できるかを判定する
-    Private Function IsDecimalText(ByVal Value As String) As Boolean
-        Dim Parsed As Decimal
-        Return Decimal.TryParse(Value, Parsed)
     End Function
 
 
