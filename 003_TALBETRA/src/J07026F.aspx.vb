@@ -204,6 +204,10 @@ Partial Public Class J07026F画
                 ' caller after logging, and the caller's transaction decides what is undone.
                 Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
             End If
+            ' The count sums all 36 statements and only DIV 1 tests the stamp, so the DIV 1 row must now hold this save's stamp.
+            If db.ExecuteParam("Select DIV From JISY08F21B Where NENDO = ? And TCD = ? And HCD = ? And DIV = 1 And UPDCHK = ?", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, gupdchk(0)).Rows.Count = 0 Then
+                Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
+            End If
 
             '更新用SQL文取得（保険者管理状況テーブル更新用）
             updtSQL = Sql_Update_Set_02()
