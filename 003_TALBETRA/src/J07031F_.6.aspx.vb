@@ -143,6 +143,8 @@ Partial Public Class J07031F画
 
             End If
 
+            db_datareader.Close()
+
             'コミット
             Db.CommitTransaction()
 
@@ -151,6 +153,7 @@ Partial Public Class J07031F画
             J07031F事 = True 'メソッド成功
         Catch ex As Exception
 
+            If db_datareader IsNot Nothing Then db_datareader.Close()
             ' Rollback runs only once Connect has succeeded. A failed Connect is just rethrown
             ' with the method name as prefix.
             If (DbConOpen) Then
@@ -196,7 +199,7 @@ Partial Public Class J07031F画
             '-----------------------------------------------------------------------
             If rs.HasRows Then
                 rs.Read()
-                s = rs.Item(0)
+                If Not rs.IsDBNull(0) Then s = rs.Item(0)
             End If
             rs.Dispose()
         Catch ex As Exception
@@ -233,7 +236,7 @@ Partial Public Class J07031F画
             If rs.HasRows Then
                 rs.Read()
 
-                d = rs.Item(0)
+                If Not rs.IsDBNull(0) Then d = rs.Item(0)
             End If
             rs.Dispose()
 
