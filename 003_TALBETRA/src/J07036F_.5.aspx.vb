@@ -59,7 +59,8 @@ Partial Public Class J07036F画
         ' This is the only concurrency check in the batch. The stored UPDCHK on the DIV 1 row must
         ' still equal gupdchk(1). If a different value has been written there since, this
         ' statement matches no row and row 1 keeps its stored values. The statements for DIV 2 to
-        ' 36 have no UPDCHK condition, so whether they write does not depend on this comparison.
+        ' 36 have no UPDCHK condition, so Data_Update refuses the whole save when DIV 1 does not
+        ' then hold gupdchk(0).
         sqlstring = sqlstring & " AND UPDCHK = '" & gupdchk(1) + "'"
         ' Each statement ends with a semicolon so the next UPDATE can be appended directly after
         ' it. The finished string is one batch of 36 statements, so whatever executes it has to
@@ -89,8 +90,7 @@ Partial Public Class J07036F画
             "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "" &
             "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "" &
             "  and   HCD between 001 and 299"
-        ' From here on there is no UPDCHK condition, so this row is written whenever the NENDO,
-        ' TCD, HCD and DIV values match.
+        ' From here on there is no UPDCHK condition; this row matches on NENDO, TCD, HCD and DIV.
         sqlstring = sqlstring & " AND DIV = 2;"
 
         sqlstring = sqlstring & "UPDATE JISY08F31B SET "
