@@ -171,10 +171,7 @@ Partial Public Class J07034画
                 ' The update, the ClsKousin step and Data_Set share this one transaction, so a
                 ' failure in any of them rolls back all three.
                 Obj_OdbcDbIf.BeginTransaction()
-                ' An empty OnClientClick is the flag 戻るボタン_Click reads to take the normal path and
-                ' skip deleting the draft row.
                 Call Data_Update(Obj_OdbcDbIf)
-                戻るボタン.OnClientClick = String.Empty
                 Dim 更 As New ClsKousin(Obj_OdbcDbIf)
                 更.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 更.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
@@ -182,6 +179,9 @@ Partial Public Class J07034画
                 更.J07034更(0)
                 Call Data_Set(Obj_OdbcDbIf)
                 Obj_OdbcDbIf.CommitTransaction()
+                ' An empty OnClientClick is the flag 戻るボタン_Click reads to take the normal path and
+                ' skip deleting the draft row.
+                戻るボタン.OnClientClick = String.Empty
                 JMsgBox("データ登録", "入力したデータを登録しました。")
                 戻るボタン.Focus()
             Catch ex As Exception

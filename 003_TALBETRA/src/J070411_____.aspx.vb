@@ -187,10 +187,6 @@ Partial Public Class J070411画
 
             Call Data_Update(odb)
 
-            ' An empty OnClientClick is the marker 戻るボタン_Click reads as "saved on this page". It
-            ' chooses between rebuilding the summaries and deleting the rows.
-            Me.戻るボタン.OnClientClick = String.Empty
-
             Dim ck As New ClsKousin(odb)
             ck.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
             ck.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
@@ -204,6 +200,10 @@ Partial Public Class J070411画
             Call Data_Set(odb)
 
             odb.CommitTransaction()
+
+            ' An empty OnClientClick is the marker 戻るボタン_Click reads as "saved on this page". It
+            ' chooses between rebuilding the summaries and deleting the rows.
+            Me.戻るボタン.OnClientClick = String.Empty
 
             Call JMsgBox("データ登録", "入力したデータを登録しました。")
 
