@@ -12,7 +12,8 @@ Public Class FormsBJobTests
         TestDb.Exec("DELETE FROM 保険者マスタ WHERE TCD = 33 OR HCD IN (133, 333)")
         TestDb.Exec("INSERT INTO 保険者マスタ (TCD, HCD, HNM) VALUES (33, 133, ?), (33, 333, ?)", "岡山テスト市", "岡山テスト組合")
         For Each t As String In {"実績有無表", "状況F", "KLSYSLOCK", "HJERR", "JISY082", "JISY08K7", "JISY08F11A", "JISY08F12A",
-                                 "JISY08F121", "JISY08F122", "JISY08F21F", "JISY08F22F"}
+                                 "JISY08F121", "JISY08F122", "JISY08F21F", "JISY08F22F", "JISY08F21B", "JISY08F22B",
+                                 "JISY08F31B", "JISY08F32B"}
             TestDb.Exec("DELETE FROM " & t & " WHERE TCD = 33")
         Next
         TestDb.Exec("DELETE FROM log情報 WHERE id = 'user33'")
@@ -199,6 +200,24 @@ Public Class FormsBJobTests
         w.Post("登録ボタン", New Dictionary(Of String, String) From {{"J001102", "9"}})
         Assert.Contains("他のユーザが処理しました", w.Html)
         Assert.Equal(5D, CDec(TestDb.Value("SELECT J0011 FROM JISY08F11C WHERE TCD = 51 AND HCD = 151 AND DIV = 2")))
+    End Sub
+
+    ''' <summary>
+    ''' 附表（J07026F画・J07036F画）：登録すると DIV 2 の行も書く。そのあと他の人が登録した（DIV 1 の UPDCHK が変わった）ら、
+    ''' 登録は断られ、DIV 2 の行も書き換えない
+    ''' </summary>
+    <Theory>
+    <InlineData("様070260F", "J07026F画", "JISY08F21B")>
+    <InlineData("様070360F", "J07036F画", "JISY08F31B")>
+    Public Sub 附表_他の人が先に登録したら登録は断られDIV2も書き換えない(ByVal button As String, ByVal page As String, ByVal table As String)
+        Dim w As WebForm = Open("", button, page, 133)
+        w.Post("登録ボタン", New Dictionary(Of String, String) From {{"J001102", "3"}})
+        Assert.Contains("入力したデータを登録しました", w.Html)
+        Assert.Equal(3D, CDec(TestDb.Value("SELECT J0011 FROM " & table & " WHERE TCD = 33 AND HCD = 133 AND DIV = 2")))
+        TestDb.Exec("UPDATE " & table & " SET UPDCHK = 'other', J0011 = 5 WHERE TCD = 33 AND HCD = 133 AND DIV IN (1, 2)")
+        w.Post("登録ボタン", New Dictionary(Of String, String) From {{"J001102", "9"}})
+        Assert.Contains("他のユーザが処理しました", w.Html)
+        Assert.Equal(5D, CDec(TestDb.Value("SELECT J0011 FROM " & table & " WHERE TCD = 33 AND HCD = 133 AND DIV = 2")))
     End Sub
 
 End Class
