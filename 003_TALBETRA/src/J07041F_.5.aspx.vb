@@ -117,11 +117,11 @@ Partial Public Class J07041F画
                     ' The matching row is found by NENDO one year back with the same TCD, HCD and
                     ' DIV, e.g. NENDO 2020/04/01 looks up 2019/04/01. When no such row exists,
                     ' Refer returns "" and the column is set to ''.
-                    sSQL &= " J0001 =  '" & Refer("JISY08F41", "J0001", "NENDO = '" & DateAdd("yyyy", -1, myReader("tb1_NENDO")) & "'" & " And " & "TCD" & " = " & myReader("tb1_TCD") & " And " & "HCD" & " = " & myReader("tb1_HCD") & " And " & "DIV" & " = " & myReader("tb1_DIV"), MyDB) & "'"
-                    sSQL &= ",J0002 =  '" & Refer("JISY08F41", "J0002", "NENDO = '" & DateAdd("yyyy", -1, myReader("tb1_NENDO")) & "'" & " And " & "TCD" & " = " & myReader("tb1_TCD") & " And " & "HCD" & " = " & myReader("tb1_HCD") & " And " & "DIV" & " = " & myReader("tb1_DIV"), MyDB) & "'"
-                    sSQL &= ",J0003 =  '" & Refer("JISY08F41", "J0003", "NENDO = '" & DateAdd("yyyy", -1, myReader("tb1_NENDO")) & "'" & " And " & "TCD" & " = " & myReader("tb1_TCD") & " And " & "HCD" & " = " & myReader("tb1_HCD") & " And " & "DIV" & " = " & myReader("tb1_DIV"), MyDB) & "'"
-                    sSQL &= ",J0004 =  '" & Refer("JISY08F41", "J0004", "NENDO = '" & DateAdd("yyyy", -1, myReader("tb1_NENDO")) & "'" & " And " & "TCD" & " = " & myReader("tb1_TCD") & " And " & "HCD" & " = " & myReader("tb1_HCD") & " And " & "DIV" & " = " & myReader("tb1_DIV"), MyDB) & "'"
-                    sSQL &= ",J0010 =  '" & Refer("JISY08F41", "J0010", "NENDO = '" & DateAdd("yyyy", -1, myReader("tb1_NENDO")) & "'" & " And " & "TCD" & " = " & myReader("tb1_TCD") & " And " & "HCD" & " = " & myReader("tb1_HCD") & " And " & "DIV" & " = " & myReader("tb1_DIV"), MyDB) & "'"
+                    sSQL &= " J0001 =  '" & Replace(Refer("JISY08F41", "J0001", "NENDO = '" & DateAdd("yyyy", -1, myReader("tb1_NENDO")) & "'" & " And " & "TCD" & " = " & myReader("tb1_TCD") & " And " & "HCD" & " = " & myReader("tb1_HCD") & " And " & "DIV" & " = " & myReader("tb1_DIV"), MyDB), "'", "''") & "'"
+                    sSQL &= ",J0002 =  '" & Replace(Refer("JISY08F41", "J0002", "NENDO = '" & DateAdd("yyyy", -1, myReader("tb1_NENDO")) & "'" & " And " & "TCD" & " = " & myReader("tb1_TCD") & " And " & "HCD" & " = " & myReader("tb1_HCD") & " And " & "DIV" & " = " & myReader("tb1_DIV"), MyDB), "'", "''") & "'"
+                    sSQL &= ",J0003 =  '" & Replace(Refer("JISY08F41", "J0003", "NENDO = '" & DateAdd("yyyy", -1, myReader("tb1_NENDO")) & "'" & " And " & "TCD" & " = " & myReader("tb1_TCD") & " And " & "HCD" & " = " & myReader("tb1_HCD") & " And " & "DIV" & " = " & myReader("tb1_DIV"), MyDB), "'", "''") & "'"
+                    sSQL &= ",J0004 =  '" & Replace(Refer("JISY08F41", "J0004", "NENDO = '" & DateAdd("yyyy", -1, myReader("tb1_NENDO")) & "'" & " And " & "TCD" & " = " & myReader("tb1_TCD") & " And " & "HCD" & " = " & myReader("tb1_HCD") & " And " & "DIV" & " = " & myReader("tb1_DIV"), MyDB), "'", "''") & "'"
+                    sSQL &= ",J0010 =  '" & Replace(Refer("JISY08F41", "J0010", "NENDO = '" & DateAdd("yyyy", -1, myReader("tb1_NENDO")) & "'" & " And " & "TCD" & " = " & myReader("tb1_TCD") & " And " & "HCD" & " = " & myReader("tb1_HCD") & " And " & "DIV" & " = " & myReader("tb1_DIV"), MyDB), "'", "''") & "'"
                     ' J0017 is written unquoted as a number. A missing previous-year row gives 0
                     ' here, not ''.
                     sSQL &= ",J0017 =  " & Refer2("JISY08F41", "J0017", "NENDO = '" & DateAdd("yyyy", -1, myReader("tb1_NENDO")) & "'" & " And " & "TCD" & " = " & myReader("tb1_TCD") & " And " & "HCD" & " = " & myReader("tb1_HCD") & " And " & "DIV" & " = " & myReader("tb1_DIV"), MyDB)
@@ -133,11 +133,13 @@ Partial Public Class J07041F画
                     MyDB.ExecuteSql(sSQL)
                 End While
             End If
+            myReader.Dispose()
             MyDB.CommitTransaction()
             MyDB.Disconnect()
             blnFndFlg = True
 
         Catch ex As Exception
+            If myReader IsNot Nothing Then myReader.Dispose()
             If tran = True Then
                 MyDB.RollbackTransaction()
                 MyDB.Disconnect()
@@ -173,7 +175,7 @@ Partial Public Class J07041F画
             wReader = Db.ExecuteSql2(sSQL)
             If wReader.HasRows Then
                 wReader.Read()
-                Refer = wReader(0)
+                If Not wReader.IsDBNull(0) Then Refer = wReader(0)
             End If
             wReader.Dispose()
         Catch ex As Exception
@@ -201,7 +203,7 @@ Partial Public Class J07041F画
             wReader = Db.ExecuteSql2(sSQL)
             If wReader.HasRows Then
                 wReader.Read()
-                Refer2 = wReader(0)
+                If Not wReader.IsDBNull(0) Then Refer2 = wReader(0)
             End If
             wReader.Dispose()
         Catch ex As Exception
