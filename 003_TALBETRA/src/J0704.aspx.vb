@@ -180,6 +180,10 @@ Partial Public Class J070411F画
             If db.ExecuteSql5(strSQL) = 0 Then
                 Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")   ' 更新でエラーの場合
             End If
+            ' The count sums all 36 statements and only DIV 1 tests the stamp, so the DIV 1 row must now hold this save's stamp.
+            If db.ExecuteParam("Select DIV From JISY08KF741 Where NENDO = ? And TCD = ? And HCD = ? And KBN = ? And DIV = 1 And UPDCHK = ?", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, gskbn1, gupdchk(0)).Rows.Count = 0 Then
+                Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
+            End If
 
             strSQL = Sql_Update_Set_02()        'SQL文設定
             If db.ExecuteSql5(strSQL) = 0 Then

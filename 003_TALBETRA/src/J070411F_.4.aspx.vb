@@ -61,8 +61,9 @@ Partial Public Class J070411F画
         strSQL = strSQL & "  and   KBN = '" & gskbn1 & "'"
         ' When the stored UPDCHK differs from gupdchk(1), this first statement matches no row and
         ' DIV 1 keeps its old figures. None of the statements for DIV 2 to 36 carries this
-        ' condition, so they run on their own keys alone. The function returns only the text and
-        ' reports nothing about how many rows any statement matched.
+        ' condition, so Data_Update refuses the whole save when DIV 1 does not then hold
+        ' gupdchk(0). The function returns only the text and reports nothing about how many rows
+        ' any statement matched.
         strSQL = strSQL & " AND UPDCHK = '" & gupdchk(1) & "'"
         ' Each statement ends with a semicolon because the next "UPDATE" is appended straight
         ' after it with no space. Without the semicolon, the DIV number and the next UPDATE would

@@ -56,7 +56,8 @@ Partial Public Class J07045F画
         WSQL = WSQL & "  and   HCD between 001 and 299"
         ' This statement matches no rows when the stored UPDCHK no longer equals gupdchk(1), for
         ' example after another save has written a new stamp. The statements for DIV = 2 to 36
-        ' have no stamp condition, so only this first statement's match depends on the stamp.
+        ' have no stamp condition, so Data_Update refuses the whole save when DIV 1 does not then
+        ' hold gupdchk(0).
         WSQL = WSQL & " AND UPDCHK = '" & gupdchk(1) & "'"
         WSQL = WSQL & " AND DIV = 1;"
         ' Each block from here repeats the DIV = 1 statement without the UPDCHK assignment and

@@ -58,8 +58,8 @@ Partial Public Class J0801F画
         str = str & "  where NENDO =  '" & gﾈﾝﾄﾞ & "'   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "  and   HCD between 300 and 887"
         ' Only this first statement has the UPDCHK condition. If the stored marker no longer
         ' equals gupdchk(1), the DIV 1 row matches nothing and keeps its old values, and the SQL
-        ' raises no error for it. No later statement in this string has a marker condition, so DIV
-        ' 2 onward still match their rows in that case.
+        ' raises no error for it. No later statement in this string has a marker condition, so
+        ' Data_Update refuses the whole save when DIV 1 does not then hold gupdchk(0).
         str = str & " AND UPDCHK = '" & gupdchk(1) & "'"
         ' Each statement ends with a semicolon, so the returned value is one string containing 36
         ' UPDATE statements. A statement added to this list needs its own terminator, otherwise it

@@ -61,9 +61,9 @@ Partial Public Class J08021F画
             & "  and   HCD between 300 and 887"
 
         ' When the stored UPDCHK no longer equals gupdchk(1), this statement updates zero rows.
-        ' That zero count is the only sign, because SQL does not raise an error for it. The other
-        ' 35 statements match on year, prefecture, insurer and DIV alone, so the stamp result has
-        ' no effect on whether they match.
+        ' SQL does not raise an error for it. The other 35 statements match on year, prefecture,
+        ' insurer and DIV alone, so Data_Update refuses the whole save when DIV 1 does not then
+        ' hold gupdchk(0).
         strSQL = strSQL & " AND UPDCHK = '" & gupdchk(1) & "'"
 
         ' The trailing semicolon ends this statement before the next "UPDATE" is appended. Every

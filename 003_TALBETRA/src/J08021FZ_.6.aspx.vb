@@ -57,9 +57,9 @@ Partial Public Class J08021FZ画
 			"  and   HCD between 300 and 887"
 		' Only this first statement, for DIV 1, carries the change-stamp condition. If the stored
 		' UPDCHK no longer equals gupdchk(1), this statement matches no row and writes nothing.
-		' The 35 statements after it have no stamp condition and still match their rows. A stale
-		' stamp therefore shows up only as zero rows affected by the DIV 1 statement. The batch
-		' text itself raises no error for it.
+		' The 35 statements after it have no stamp condition, so Data_Update refuses the whole
+		' save when DIV 1 does not then hold gupdchk(0). The batch text itself raises no error for
+		' it.
 		sqlet = sqlet & " AND UPDCHK = '" & gupdchk(1) & "'"
 		' DIV picks which report row this statement writes. The semicolon ends the statement so
 		' the next UPDATE can follow directly in the same string. Without it, the two statements

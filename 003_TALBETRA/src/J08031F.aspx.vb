@@ -77,9 +77,8 @@ Partial Public Class J08031F画
         ret = ret & "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString
         ret = ret & "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString
         ret = ret & "  and   HCD between 300 and 887"
-        ' From here on no statement tests or sets UPDCHK. Rows for DIV 2 onward are written
-        ' whether or not the DIV 1 statement matched, and the lock value lives on the DIV 1 row
-        ' only.
+        ' From here on no statement tests or sets UPDCHK. Data_Update refuses the whole save when
+        ' the DIV 1 statement did not match, and the lock value lives on the DIV 1 row only.
         ret = ret & " AND DIV = 2;"
         '「 建設コンサルタンツ職員
         ret = ret & "UPDATE JISY09F31 SET "
