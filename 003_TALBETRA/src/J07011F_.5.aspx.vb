@@ -178,6 +178,7 @@ Partial Public Class J07011F画
 
                 End While
             End If
+            dbReader.Dispose()
 
             dbChk.CommitTransaction()
             dbChk.Disconnect()
@@ -185,6 +186,7 @@ Partial Public Class J07011F画
             wRetCode = True
 
         Catch ex As Exception
+            If dbReader IsNot Nothing Then dbReader.Dispose()
             ' Roll back only when Connect succeeded; otherwise there is no transaction to undo.
             If flgConnect Then
                 dbChk.RollbackTransaction()
@@ -233,6 +235,7 @@ Partial Public Class J07011F画
             dbReader.Dispose()
 
         Catch ex As Exception
+            If dbReader IsNot Nothing Then dbReader.Dispose()
             Throw New Exception("Refer " & ex.Message, ex)
         End Try
 
@@ -265,12 +268,13 @@ Partial Public Class J07011F画
 
             If dbReader.HasRows Then
                 dbReader.Read()
-                value = dbReader(0)
+                If Not dbReader.IsDBNull(0) Then value = dbReader(0)
             End If
 
             dbReader.Dispose()
 
         Catch ex As Exception
+            If dbReader IsNot Nothing Then dbReader.Dispose()
             Throw New Exception("Refer2 " & ex.Message, ex)
         End Try
 

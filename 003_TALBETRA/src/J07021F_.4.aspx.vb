@@ -182,7 +182,7 @@ Partial Public Class J07021F画
 
                 End While
             End If
-
+            MdbRead.Dispose()
 
             'コミット
             MDB.CommitTransaction()
@@ -191,6 +191,7 @@ Partial Public Class J07021F画
             Ret = True
 
         Catch ex As Exception
+            If MdbRead IsNot Nothing Then MdbRead.Dispose()
 
             'ロールバック
             If Flg_MdbOpen = True Then

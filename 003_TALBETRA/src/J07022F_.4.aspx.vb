@@ -134,6 +134,7 @@ Partial Public Class J07022F画
 
                 End While
             End If
+            odRd.Dispose()
 
             db.CommitTransaction()
             db.Disconnect()
@@ -141,6 +142,7 @@ Partial Public Class J07022F画
             ' was saved. Errors show an alert and return False instead of throwing.
             TransactionEnd = True
         Catch ex As Exception
+            If odRd IsNot Nothing Then odRd.Dispose()
             If TransactionStart = True Then
                 db.RollbackTransaction()
                 db.Disconnect()
@@ -190,9 +192,8 @@ Partial Public Class J07022F画
 
             If (odRd.HasRows = True) Then
                 odRd.Read()
-                ' Only the first column of the first row is returned. A NULL value makes CStr
-                ' throw, and the caller's catch then rolls back the whole copy.
-                Refer = CStr(odRd(0))
+                ' Only the first column of the first row is returned. A NULL value leaves "".
+                If Not odRd.IsDBNull(0) Then Refer = CStr(odRd(0))
             End If
 
             odRd.Dispose()
@@ -234,7 +235,7 @@ Partial Public Class J07022F画
                 odRd.Read()
                 ' With no rows the result stays 0, so an absent row and a stored zero look the
                 ' same.
-                Refer2 = CDec(odRd(0))
+                If Not odRd.IsDBNull(0) Then Refer2 = CDec(odRd(0))
             End If
 
             odRd.Dispose()

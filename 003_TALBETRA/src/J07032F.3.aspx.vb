@@ -141,6 +141,7 @@ Partial Public Class J07032F画
 
                 End While
             End If
+            dm.Dispose()
 
             cn.CommitTransaction()
             cn.Disconnect()
@@ -148,6 +149,7 @@ Partial Public Class J07032F画
             wRet = True
 
         Catch ex As Exception
+            If dm IsNot Nothing Then dm.Dispose()
             ' Rollback and disconnect run only once Connect has succeeded. The original exception
             ' is kept as the inner exception.
             If wOpen Then
@@ -189,7 +191,7 @@ Partial Public Class J07032F画
             dm = Db.ExecuteSql2(strSql, -1)
             If (dm.HasRows()) Then
                 dm.Read()
-                strRet = dm(0)
+                If Not dm.IsDBNull(0) Then strRet = dm(0)
             End If
             dm.Dispose()
         Catch ex As Exception
@@ -219,7 +221,7 @@ Partial Public Class J07032F画
             dm = Db.ExecuteSql2(strSql, -1)
             If (dm.HasRows()) Then
                 dm.Read()
-                decRet = dm(0)
+                If Not dm.IsDBNull(0) Then decRet = dm(0)
             End If
             dm.Dispose()
         Catch ex As Exception
