@@ -171,6 +171,10 @@ Partial Public Class J070111F画
             If db.ExecuteSql5(strSQL, -1) = 0 Then
                 Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
             End If
+            ' The count sums all 60 statements and only DIV 1 tests the stamp, so the DIV 1 row must now hold this save's stamp.
+            If db.ExecuteParam("Select DIV From JISY08KF711 Where NENDO = ? And TCD = ? And HCD = ? And KBN = ? And DIV = 1 And UPDCHK = ?", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "7111", gupdchk(0)).Rows.Count = 0 Then
+                Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
+            End If
             strSQL = Sql_Update_Set_02()
             '更新を実行する
             If db.ExecuteSql5(strSQL, -1) = 0 Then

@@ -73,7 +73,7 @@ Partial Public Class J070111F画
         ' This is the concurrency check: DIV 1 changes only while its stored UPDCHK still equals
         ' gupdchk(1). If another save has changed UPDCHK since the record was loaded, this
         ' statement matches zero rows. The statements for DIV 2 to 60 carry no UPDCHK condition,
-        ' so whether they match does not depend on it.
+        ' so Data_Update rejects the whole save when the DIV 1 row did not take gupdchk(0).
         strSQL = strSQL + " AND UPDCHK = '" & gupdchk(1) & "'"
         ' The semicolon is the only separator between this statement and the next, because the
         ' next "UPDATE" is appended with no space in front of it. Every matching stored row is

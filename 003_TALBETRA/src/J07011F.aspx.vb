@@ -193,6 +193,10 @@ Partial Public Class J07011F画
             If db1.ExecuteSql5(strSQL) = 0 Then
                 Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
             End If
+            ' The count sums all 60 statements and only DIV 1 tests the stamp, so the DIV 1 row must now hold this save's stamp.
+            If db1.ExecuteParam("Select DIV From JISY08F121 Where NENDO = ? And TCD = ? And HCD = ? And DIV = 1 And UPDCHK = ?", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, gupdchk(0)).Rows.Count = 0 Then
+                Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
+            End If
 
             strSQL = Sql_Update_Set_02()
             If db1.ExecuteSql5(strSQL) = 0 Then

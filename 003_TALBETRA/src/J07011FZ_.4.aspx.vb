@@ -176,6 +176,10 @@ Partial Public Class J07011FZ画
             If (db.ExecuteSql5(SqlStr, -1) = 0) Then
                 Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
             End If
+            ' The count sums all 60 statements and only DIV 1 tests the stamp, so the DIV 1 row must now hold this save's stamp.
+            If db.ExecuteParam("Select DIV From JISY08F121Z Where NENDO = ? And TCD = ? And HCD = ? And DIV = 1 And UPDCHK = ?", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, gupdchk(0)).Rows.Count = 0 Then
+                Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
+            End If
 
             '★[JISY08F122Z] - 保険者別指定異動（２２）
             SqlStr = Sql_Update_Set_02()

@@ -61,9 +61,8 @@ Partial Public Class J07011F画
         ' where".
         rtn = rtn & "  where NENDO =  '" & gﾈﾝﾄﾞ & "' " & "  and   TCD =  " & Me.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "   and   HCD =  " & Me.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "  and   HCD between 001 and 887"
         ' When UPDCHK no longer equals gupdchk(1), this statement matches no row and row 1 keeps
-        ' its old values. The statements for DIV 2 to 60 have no such condition and apply
-        ' regardless. The row count of this first statement is therefore the only place in the
-        ' batch that shows whether the stamp matched.
+        ' its old values. The statements for DIV 2 to 60 have no such condition, so Data_Update
+        ' rejects the whole save when the DIV 1 row did not take gupdchk(0).
         rtn = rtn & " AND UPDCHK = '" & Me.gupdchk(1) & "'"
         ' The semicolon closes this statement so the next UPDATE can follow in the same string.
         ' Whatever runs the returned text has to accept several statements in one batch.

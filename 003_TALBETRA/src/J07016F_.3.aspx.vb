@@ -107,8 +107,8 @@ Partial Public Class J07016F画
         s01update += ",J0018" & " =  " & Decimal.Parse(Me.J001802.Text).ToString()   '7.2バイト
         s01update += ",J0019" & " =  " & Decimal.Parse(Me.J001902.Text).ToString()   '7.2バイト
 
-        ' Row 2 has no UPDCHK test. It is updated whenever a row with this key and DIV = 2 exists,
-        ' whatever the outcome of the DIV = 1 check.
+        ' Row 2 has no UPDCHK test of its own. When the DIV = 1 check fails, Data_Update rejects
+        ' the whole save, this row included.
         s01update += "  where NENDO =  " & "'" & gﾈﾝﾄﾞ & "'"
         s01update += "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString
         s01update += "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString
