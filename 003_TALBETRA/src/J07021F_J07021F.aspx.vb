@@ -57,8 +57,7 @@ Partial Public Class J07021F画
         ' outside that range makes every statement match no row, with no error raised here.
         strsql = strsql & "  and   HCD between 001 and 887"
         ' Only the DIV = 1 statement carries this check. When the stored UPDCHK differs from
-        ' gupdchk(1), this statement changes no row, J columns included, but nothing in this
-        ' string keeps the statements for DIV 2 to 60 from running.
+        ' gupdchk(1), this statement changes no row, J columns included.
         strsql = strsql & " AND UPDCHK = '" & Me.gupdchk(1) & "'"
         ' The semicolon ends this statement so the next UPDATE starts a new one in the same
         ' string. It follows DIV directly, with no space, and needs none.
@@ -79,8 +78,7 @@ Partial Public Class J07021F画
         strsql = strsql & ",J0018 =  " & System.Decimal.Parse(Me.J001802.Text).ToString
         strsql = strsql & ",J0019 =  " & System.Decimal.Parse(Me.J001902.Text).ToString
 
-        ' Same key as row 1 minus the UPDCHK term, so a stored UPDCHK mismatch has no effect on
-        ' this row.
+        ' Same key as row 1 minus the UPDCHK term.
         strsql = strsql & "  where NENDO = " & " '" & CStr(Me.gﾈﾝﾄﾞ) & "'"
         strsql = strsql & "   and   TCD = " & " " & Me.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString
         strsql = strsql & "   and   HCD = " & " " & Me.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString

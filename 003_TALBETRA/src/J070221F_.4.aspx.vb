@@ -57,17 +57,13 @@ Partial Public Class J070221F画
         ' range has to be made in all 36.
         sql = sql & "  where NENDO =  '" & gﾈﾝﾄﾞ & "'" & "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "  and   HCD between 300 and 887   and   KBN = '" + gskbn1 + "'"
         ' Only this first statement carries the stamp test. If the stored UPDCHK no longer equals
-        ' gupdchk(1), this statement matches no row and DIV 1 is left unchanged. Nothing in the
-        ' batch text makes the later 35 statements depend on that outcome, so they still write DIV
-        ' 2 to 36. The stamp therefore guards row DIV 1 alone. The only sign of a mismatch in this
-        ' text is that this first statement affects zero rows, while the batch as a whole still
-        ' runs.
+        ' gupdchk(1), this statement matches no row and DIV 1 is left unchanged.
         sql = sql & " AND UPDCHK = '" + gupdchk(1) + "'"
         ' DIV 1 is the only row whose stamp is both checked and replaced by this batch. The
         ' remaining rows keep whatever UPDCHK they already hold.
         sql = sql & " AND DIV = 1;"
         ' From here on the statements have no UPDCHK column and no UPDCHK condition. Each one
-        ' writes its row whenever NENDO, TCD, HCD, KBN and DIV match, whatever the stamp holds.
+        ' matches its row on NENDO, TCD, HCD, KBN and DIV alone.
         sql = sql & "UPDATE JISY08KF721 SET "
         sql = sql & " J0001 = '" & SanitizeSQL(J000102.Text) & "'"
         sql = sql & ",J0010 = '" & SanitizeSQL(J001002.Text) & "'"

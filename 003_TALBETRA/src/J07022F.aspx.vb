@@ -178,6 +178,10 @@ Partial Public Class J07022F画
             If db.ExecuteSql5(sql, -1) = 0 Then
                 Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
             End If
+            ' The count sums all 36 statements and only DIV 1 tests the stamp, so the DIV 1 row must now hold this save's stamp.
+            If db.ExecuteParam("Select DIV From JISY08F21C Where NENDO = ? And TCD = ? And HCD = ? And DIV = 1 And UPDCHK = ?", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, gupdchk(0)).Rows.Count = 0 Then
+                Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
+            End If
 
             sql = Sql_Update_Set_02()
             '実行

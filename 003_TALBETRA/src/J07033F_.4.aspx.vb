@@ -79,8 +79,7 @@ Partial Public Class J07033F画
         sql = sql & ",J0017 =  " & Decimal.Parse((J001702.Text)).ToString
         sql = sql & ",J0018 =  " & Decimal.Parse((J001802.Text)).ToString
         sql = sql & ",J0019 =  " & Decimal.Parse((J001902.Text)).ToString
-        ' This WHERE clause has the same key as DIV 1 but no UPDCHK condition, so this row is
-        ' written whatever change code it holds.
+        ' This WHERE clause has the same key as DIV 1 but no UPDCHK condition.
         sql = sql & "  where NENDO =  '" & gﾈﾝﾄﾞ & "'" & "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "  and   HCD between 001 and 299"
         ' Ends the DIV 2 statement, filled from the controls ending in 02, such as J001102 into
         ' J0011.

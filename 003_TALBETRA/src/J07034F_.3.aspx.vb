@@ -200,6 +200,10 @@ Partial Public Class J07034F画
                 Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
                 '// 2016/06/05 End
             End If
+            ' The count sums all 36 statements and only DIV 1 tests the stamp, so the DIV 1 row must now hold this save's stamp.
+            If db.ExecuteParam("Select DIV From JISY08F31D Where NENDO = ? And TCD = ? And HCD = ? And DIV = 1 And UPDCHK = ?", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, gupdchk(0)).Rows.Count = 0 Then
+                Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
+            End If
 
             SqlTxt = Sql_Update_Set_02()           '// UPDATE_UPDCHKの生成
 
