@@ -13,7 +13,7 @@ Public Class FormsBJobTests
         TestDb.Exec("INSERT INTO 保険者マスタ (TCD, HCD, HNM) VALUES (33, 133, ?), (33, 333, ?)", "岡山テスト市", "岡山テスト組合")
         For Each t As String In {"実績有無表", "状況F", "KLSYSLOCK", "HJERR", "JISY082", "JISY08K7", "JISY08F11A", "JISY08F12A",
                                  "JISY08F121", "JISY08F122", "JISY08F21F", "JISY08F22F", "JISY08F21B", "JISY08F22B",
-                                 "JISY08F31B", "JISY08F32B"}
+                                 "JISY08F31B", "JISY08F32B", "JISY08F41", "JISY08F42"}
             TestDb.Exec("DELETE FROM " & t & " WHERE TCD = 33")
         Next
         TestDb.Exec("DELETE FROM log情報 WHERE id = 'user33'")
@@ -218,6 +218,21 @@ Public Class FormsBJobTests
         w.Post("登録ボタン", New Dictionary(Of String, String) From {{"J001102", "9"}})
         Assert.Contains("他のユーザが処理しました", w.Html)
         Assert.Equal(5D, CDec(TestDb.Value("SELECT J0011 FROM " & table & " WHERE TCD = 33 AND HCD = 133 AND DIV = 2")))
+    End Sub
+
+    ''' <summary>
+    ''' 附表（J07041F画）の事業名転記：前年度の行の事業名などを写す。引用符を含む名前も、空（NULL）の欄も写せる
+    ''' </summary>
+    <Fact>
+    Public Sub 附表_事業名転記は引用符を含む名前と空の欄も前年度から写す()
+        Dim w As WebForm = Open("", "様070410F", "J07041F画", 133)
+        TestDb.Exec("INSERT INTO JISY08F41 (NENDO, TCD, HCD, DIV, J0001, J0002, J0017) VALUES ('2023/01/01', 33, 133, 1, ?, ?, 1.5), ('2023/01/01', 33, 133, 2, ?, NULL, NULL)",
+                    "O'Hara", "事業A", "事業B")
+        w.Post("事業名転記")
+        Assert.Equal("/TALBETRA/J07041F画.aspx", Uri.UnescapeDataString(w.Url.AbsolutePath))
+        Assert.Equal("O'Hara", TestDb.Value("SELECT J0001 FROM JISY08F41 WHERE NENDO = '2024/01/01' AND TCD = 33 AND HCD = 133 AND DIV = 1"))
+        Assert.Equal("事業B", TestDb.Value("SELECT J0001 FROM JISY08F41 WHERE NENDO = '2024/01/01' AND TCD = 33 AND HCD = 133 AND DIV = 2"))
+        Assert.Equal("", TestDb.Value("SELECT J0002 FROM JISY08F41 WHERE NENDO = '2024/01/01' AND TCD = 33 AND HCD = 133 AND DIV = 2"))
     End Sub
 
 End Class
