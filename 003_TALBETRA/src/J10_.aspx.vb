@@ -154,9 +154,9 @@ Public Class J10印
         ' Era labels are built here and returned as constant columns with spaces removed. Wareki
         ' and Wareki02 come from GetWarekiR, the others from GetWareki.
         Sql = Sql & ",'" & cm.GetWarekiR(DateAdd("yyyy", -2, gﾈﾝﾄﾞ)).Replace(" ", "") & "' as Wareki02"
-        Sql = Sql & ",'" & cm.GetWareki(DateAdd("y", -1, gﾈﾝﾄﾞ)).Replace(" ", "") & "' as Wareki01"
+        Sql = Sql & ",'" & cm.GetWareki(DateAdd("yyyy", -1, gﾈﾝﾄﾞ)).Replace(" ", "") & "' as Wareki01"
         Sql = Sql & ",'" & cm.GetWarekiR(gﾈﾝﾄﾞ).Replace(" ", "") & "' as Wareki"
-        Sql = Sql & ",'" & cm.GetWareki(DateAdd("y", 1, gﾈﾝﾄﾞ)).Replace(" ", "") & "' as Wareki1"
+        Sql = Sql & ",'" & cm.GetWareki(DateAdd("yyyy", 1, gﾈﾝﾄﾞ)).Replace(" ", "") & "' as Wareki1"
 
         Sql = Sql & ", hm1.TNM as hm1_TNM"
         Sql = Sql & ", hm1.HNM as hm1_HNM"
