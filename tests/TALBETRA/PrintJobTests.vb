@@ -189,6 +189,19 @@ Public Class PrintJobTests
         Assert.True(failed.Count = 0, failed.Count & " pages:" & vbLf & String.Join(vbLf, failed))
     End Sub
 
+    ''' <summary>J10印：2024 年度の和暦の見出しは前年度 令和05、翌年度 令和07</summary>
+    <Fact>
+    Public Sub J10印_前年度と翌年度の和暦()
+        TestDb.Exec("DELETE FROM JISY11 WHERE TCD = 34")
+        TestDb.Exec("INSERT INTO JISY11 (NENDO, TCD, HCD, DIV, J0011) VALUES (?, 34, 141, 0, 111)", 年度)
+        Dim w As WebForm = Menu(7, "JMENU1", 141)
+        w.Get("/TALBETRA/" & Uri.EscapeDataString("J10印") & ".aspx")
+        Dim pdf As String = PdfText(w.Bytes)
+        Assert.Contains("tb1_j0011=111", pdf)
+        Assert.Contains("wareki01=令和05", pdf)
+        Assert.Contains("wareki1=令和07", pdf)
+    End Sub
+
 End Class
 
 ''' <summary>ClsPrtput の印刷ワーク作成（附表）を直接呼ぶ</summary>
