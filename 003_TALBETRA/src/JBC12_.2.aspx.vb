@@ -1051,8 +1051,8 @@ Public Class JBC12画
         ' removed here. pMsg1 is inserted as given, so callers must pass a title without quotes.
         pMsg2 = pMsg2.Replace(vbCr, "").Replace(vbLf, "").Replace("'", "").Replace("""", "")
         ' The key "Mess1" is fixed, and ClientScript ignores a second block with the same type and
-        ' key. So only the first JMsgBox call in a request reaches the browser. For example, if
-        ' Data_Update reports an error, the later "登録しました" alert in 登録ボタン_Click is dropped.
+        ' key. So only the first JMsgBox call in a request reaches the browser. 登録ボタン_Click shows
+        ' "登録しました" only after Data_Update succeeded, so it never meets Data_Update's error alert.
         ClientScript.RegisterClientScriptBlock(Me.GetType(), "Mess1", "<script type='text/javascript'>alert('" & pMsg1 & "\n" & pMsg2 & "'); </script>")
     End Sub
 
