@@ -236,11 +236,11 @@ Partial Public Class ClsPrintJ
         s += ",tb2.J404508 as tb2_J404508"
         s += ",tb2.J404509 as tb2_J404509"
 
-        s += ",'" & cm.GetWareki(DateAdd("y", -2, gﾈﾝﾄﾞ)).Replace(" ", "") & "' as Wareki02"
-        s += ",'" & cm.GetWareki(DateAdd("y", -1, gﾈﾝﾄﾞ)).Replace(" ", "") & "' as Wareki01"
+        s += ",'" & cm.GetWareki(DateAdd("yyyy", -2, gﾈﾝﾄﾞ)).Replace(" ", "") & "' as Wareki02"
+        s += ",'" & cm.GetWareki(DateAdd("yyyy", -1, gﾈﾝﾄﾞ)).Replace(" ", "") & "' as Wareki01"
         ' Spaces are removed so the era label is one unbroken string inside the quoted column.
         s += ",'" & cm.GetWareki(gﾈﾝﾄﾞ).Replace(" ", "") & "' as Wareki"
-        s += ",'" & cm.GetWareki(DateAdd("y", +1, gﾈﾝﾄﾞ)).Replace(" ", "") & "' as Wareki1"
+        s += ",'" & cm.GetWareki(DateAdd("yyyy", +1, gﾈﾝﾄﾞ)).Replace(" ", "") & "' as Wareki1"
 
         s += ", hm1.TNM as hm1_TNM"
         s += ", hm1.HNM as hm1_HNM"
@@ -356,9 +356,9 @@ Partial Public Class ClsPrintJ
         s += ",tb1.J5312 as tb1_J5312"
         ' "yyyy" moves whole years: a fiscal year of 2020-04-01 labels 2018-04-01 here.
         s += ",'" & cm.GetWarekiR(DateAdd("yyyy", -2, gﾈﾝﾄﾞ)).Replace(" ", "") & "' as Wareki02"
-        s += ",'" & cm.GetWareki(DateAdd("y", -1, gﾈﾝﾄﾞ)).Replace(" ", "") & "' as Wareki01"
+        s += ",'" & cm.GetWareki(DateAdd("yyyy", -1, gﾈﾝﾄﾞ)).Replace(" ", "") & "' as Wareki01"
         s += ",'" & cm.GetWarekiR(gﾈﾝﾄﾞ).Replace(" ", "") & "' as Wareki"
-        s += ",'" & cm.GetWareki(DateAdd("y", +1, gﾈﾝﾄﾞ)).Replace(" ", "") & "' as Wareki1"
+        s += ",'" & cm.GetWareki(DateAdd("yyyy", +1, gﾈﾝﾄﾞ)).Replace(" ", "") & "' as Wareki1"
 
         s += ", hm1.TNM as hm1_TNM"
         s += ", hm1.HNM as hm1_HNM"
