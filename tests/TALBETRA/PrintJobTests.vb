@@ -202,6 +202,21 @@ Public Class PrintJobTests
         Assert.Contains("wareki1=令和07", pdf)
     End Sub
 
+    ''' <summary>選択印刷の様式６（６）（SEL_153）：2024 年度の和暦の見出しは 令和04・05・06・07</summary>
+    <Fact>
+    Public Sub 選択印刷_様式６の前後の年度の和暦()
+        TestDb.Exec("DELETE FROM JISY07001B WHERE TCD = 34")
+        TestDb.Exec("DELETE FROM JISY07002B WHERE TCD = 34")
+        TestDb.Exec("INSERT INTO JISY07001B (NENDO, TCD, HCD) VALUES (?, 34, 141)", 年度)
+        TestDb.Exec("INSERT INTO JISY07002B (NENDO, TCD, HCD) VALUES (?, 34, 141)", 年度)
+        Dim w As WebForm = Menu(7, "JMENU1", 141)
+        w.Post(Nothing, New Dictionary(Of String, String) From {{"__EVENTTARGET", "処理4"}, {"処理_G", "処理4"}})
+        w.Post("一括処理", Mode(4, "SEL_153"))
+        Dim pdf As String = Print(w, "J", 141)
+        Assert.Contains("wareki02=令和04", pdf)
+        Assert.Contains("wareki1=令和07", pdf)
+    End Sub
+
 End Class
 
 ''' <summary>ClsPrtput の印刷ワーク作成（附表）を直接呼ぶ</summary>
