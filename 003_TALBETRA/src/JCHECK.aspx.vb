@@ -94,9 +94,12 @@ Partial Public Class JCHECK
             If pPara = "" Then
                 Err_Rtn("一括チェック処理,実績報告一括チェック処理エラー", "パラメータエラー")
             End If
+            If pPara.Split(","c).Length <> 2 Then
+                Err_Rtn("一括チェック処理,実績報告一括チェック処理エラー", "パラメータエラー")
+            End If
 
-            ' DSN and the result file are added after every field of P, so their index depends on
-            ' how many commas P holds. For example, P="J1,A" gives J1, A, DSN, file.
+            ' DSN and the result file are added after the two fields of P, at index 2 and 3. For
+            ' example, P="J1,A" gives J1, A, DSN, file.
             pPara = pPara & "," & DSN & "," & rFile
             Dim pParaArray() As String = pPara.Split(","c)
             ' The task is not awaited. It runs past this request, and its progress reaches the
@@ -109,6 +112,7 @@ Partial Public Class JCHECK
                 lbMess2.Text = "処理状況：1 / 10"
             Else
                 lbMess2.Text = "処理状況：開始"
+                Err_Rtn("一括チェック処理,実績報告一括チェック処理エラー", "パラメータエラー")
             End If
 
         End If
