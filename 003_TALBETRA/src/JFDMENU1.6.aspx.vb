@@ -116,6 +116,9 @@ Partial Public Class JFDMENU1
             End If
 
         Catch ex As Exception
+            SysLock_Get = 1
+            MSG_STR.Value = "SysLock_Get " & ex.Message
+            MSG_KBN.Value = "1"
         Finally
             If odbReader IsNot Nothing Then
                 odbReader.Dispose()
