@@ -60,6 +60,10 @@ Partial Public Class JFDMENU2
             Catch exT As Threading.ThreadAbortException
                 '*** 何もしない
             Catch ex As Exception
+                HttpContext.Current.Response.ClearHeaders()
+                HttpContext.Current.Response.ContentEncoding = System.Text.Encoding.UTF8
+                MSG_STR.Value = "ファイルのダウンロードに失敗しました。" & vbCrLf & ex.Message
+                MSG_KBN.Value = "1"
             End Try
         End If
         If 処理.Value = "出力処理" Then
@@ -153,8 +157,18 @@ Partial Public Class JFDMENU2
 
     '終了ボタン
     Protected Sub 終了_Click(sender As Object, e As EventArgs) Handles 終了.Click
+        If Not IsLocalUrl(menu.Value) Then
+            Exit Sub
+        End If
         Response.Redirect(menu.Value)
     End Sub
+
+    'サイト内の相対URLかを判定
+    Private Function IsLocalUrl(ByVal url As String) As Boolean
+        If String.IsNullOrEmpty(url) Then Return False
+        If url.StartsWith("//") OrElse url.Contains("\") Then Return False
+        Return Uri.IsWellFormedUriString(url, UriKind.Relative)
+    End Function
 
     '出力処理
     Private Function 出力処理() As Boolean
