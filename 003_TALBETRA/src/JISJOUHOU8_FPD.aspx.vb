@@ -110,6 +110,9 @@ Partial Public Class FPDCLASSjH30
                                   " AND t4.DIV=04+8" &
                                   " AND t5.DIV=05+8" &
                                   " AND t6.DIV=06+8"
+                    If Not drB Is Nothing Then
+                        drB.Dispose()
+                    End If
                     drB = dbj.ExecuteSql2(strSELECT2)
                     ' The upper bound is 60, so there are 61 slots, of which only 0 to 59 are
                     ' filled. Slot = (table number - 1) * 10 + column position, where J0001 is
@@ -386,10 +389,10 @@ Partial Public Class FPDCLASSjH30
                     ' This is the run date, not the data year, so the same data exported on two
                     ' different days gives different rows.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    ' The lookup is keyed on HCD alone. "0" is a minimum width, so 12 is written
+                    ' The lookup is keyed on HCD and TCD. "0" is a minimum width, so 12 is written
                     ' as "12" and a fractional value is rounded.
                     JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV",
-                                                    "HCD=" & dr("tb1_HCD"))).ToString("0")
+                                                    "HCD=" & dr("tb1_HCD") & " and TCD=" & dr("tb1_TCD"))).ToString("0")
 
                     ' Fixed 84-space filler. Slots 7 to 46 and 54 to 76 are not written by this
                     ' method.
@@ -562,8 +565,11 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY07021F02 " & ex.Message, ex)
 
         Finally
-            ' Closes the outer reader on every path, including when a query or a conversion
-            ' throws.
+            ' Closes the outer and inner readers on every path, including when a query or a
+            ' conversion throws.
+            If Not drB Is Nothing Then
+                drB.Dispose()
+            End If
             If Not dr Is Nothing Then
                 dr.Dispose()
             End If
