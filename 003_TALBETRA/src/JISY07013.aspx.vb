@@ -93,11 +93,14 @@ Partial Public Class FPDCLASSjH30
                     SQLw = SQLw & " WHERE t1.NENDO = t2.NENDO AND t1.TCD   = t2.TCD AND t1.HCD   = t2.HCD AND t1.NENDO = t3.NENDO AND t1.TCD   = t3.TCD AND t1.HCD   = t3.HCD AND t1.NENDO = t4.NENDO AND t1.TCD   = t4.TCD AND t1.HCD   = t4.HCD AND t1.NENDO = t5.NENDO AND t1.TCD   = t5.TCD AND t1.HCD   = t5.HCD AND t1.NENDO = t6.NENDO AND t1.TCD   = t6.TCD AND t1.HCD   = t6.HCD AND t1.NENDO = t7.NENDO AND t1.TCD   = t7.TCD AND t1.HCD   = t7.HCD AND t1.NENDO = t8.NENDO AND t1.TCD   = t8.TCD AND t1.HCD   = t8.HCD AND t1.NENDO = t9.NENDO AND t1.TCD   = t9.TCD AND t1.HCD   = t9.HCD AND t1.NENDO = t10.NENDO AND t1.TCD   = t10.TCD AND t1.HCD   = t10.HCD AND t1.NENDO = t11.NENDO AND t1.TCD   = t11.TCD AND t1.HCD   = t11.HCD AND t1.NENDO = t12.NENDO AND t1.TCD   = t12.TCD AND t1.HCD   = t12.HCD AND t1.NENDO = t13.NENDO AND t1.TCD   = t13.TCD AND t1.HCD   = t13.HCD AND t1.NENDO = t14.NENDO AND t1.TCD   = t14.TCD AND t1.HCD   = t14.HCD AND t1.NENDO = t15.NENDO AND t1.TCD   = t15.TCD AND t1.HCD   = t15.HCD AND "
                     SQLw = SQLw & " t1.NENDO='" & 年度.ToString("yyyy/MM/dd") & "'" & " AND t1.TCD=" & dr1("tb1_TCD") & " AND t1.HCD=" & dr1("tb1_HCD")
                     SQLw = SQLw & " AND t1.DIV=01 AND t2.DIV=02 AND t3.DIV=03 AND t4.DIV=04 AND t5.DIV=05 AND t6.DIV=06 AND t7.DIV=07 AND t8.DIV=08 AND t9.DIV=09 AND t10.DIV=10 AND t11.DIV=11 AND t12.DIV=12 AND t13.DIV=13 AND t14.DIV=14 AND t15.DIV=15"
+                    If Not (dr2 Is Nothing) Then
+                        dr2.Dispose()
+                    End If
                     dr2 = dbj.ExecuteSql2(SQLw)
                     ' Sixteen slots, of which 0 to 14 are used; slot k holds J0161 of DIV k+1. A
                     ' null column leaves its slot Nothing.
                     Dim t1(15) As String
-                    If dr2.HasRows = True Then
+                    If dr2.HasRows = True AndAlso dr2.Read() Then
                         If IsDBNull(dr2("t1_J0161")) = False Then t1(0) = dr2("t1_J0161")
                         If IsDBNull(dr2("t2_J0161")) = False Then t1(1) = dr2("t2_J0161")
                         If IsDBNull(dr2("t3_J0161")) = False Then t1(2) = dr2("t3_J0161")
@@ -118,10 +121,11 @@ Partial Public Class FPDCLASSjH30
                     SQLw = SQLw & "SELECT t1.J1311 As t1_J1311,t1.J1501 As t1_J1501,t1.J1502 As t1_J1502,t1.J1503 As t1_J1503,t1.J1504 As t1_J1504,t1.J1505 As t1_J1505,t1.J1506 As t1_J1506,t1.J1508 As t1_J1508,t1.J1509 As t1_J1509"
                     SQLw = SQLw & " FROM JISY08F122 As t1"
                     SQLw = SQLw & " WHERE  t1.NENDO='" & 年度.ToString("yyyy/MM/dd") & "'" & " AND t1.TCD=" & dr1("tb1_TCD") & " AND t1.HCD=" & dr1("tb1_HCD")
+                    dr2.Dispose()
                     dr2 = dbj.ExecuteSql2(SQLw)
                     ' Slots 0 to 8 are used, in the column order of the query above.
                     Dim t2(9) As String
-                    If dr2.HasRows = True Then
+                    If dr2.HasRows = True AndAlso dr2.Read() Then
                         If IsDBNull(dr2("t1_J1311")) = False Then t2(0) = dr2("t1_J1311")
                         If IsDBNull(dr2("t1_J1501")) = False Then t2(1) = dr2("t1_J1501")
                         If IsDBNull(dr2("t1_J1502")) = False Then t2(2) = dr2("t1_J1502")
@@ -181,7 +185,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")
                     '独自管理
                     '保険者番号 2013/03/11
-                    JISYFDW(5, OUTCNT) = Format(Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr1("tb1_HCD"))), "0")
+                    JISYFDW(5, OUTCNT) = Format(Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr1("tb1_HCD") & " and TCD=" & dr1("tb1_TCD"))), "0")
                     '介護保健事業給付費等支払計画書　項番４以降
                     JISYFDW(6, OUTCNT) = Space(84)
 
@@ -266,6 +270,9 @@ Partial Public Class FPDCLASSjH30
             ' dr1 is disposed whether the loop ends normally or by exception.
             If Not (dr1 Is Nothing) Then
                 dr1.Dispose()
+            End If
+            If Not (dr2 Is Nothing) Then
+                dr2.Dispose()
             End If
         End Try
 
