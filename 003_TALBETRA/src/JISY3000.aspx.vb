@@ -350,6 +350,7 @@ Partial Public Class FPDCLASSjH30
                         End If
 
                     End If
+                    wkSQL特.Dispose()
                     ' In these names the first digit is the category and the rest picks the
                     ' column, 2 to 10 for J0011 to J0019. For example, strf610 is t6_J0019. The
                     ' J0001 labels differ: strf is category 1, and strf11 to strf51 are categories
@@ -434,7 +435,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     ' Insurer DIV from 保険者マスタ, written as one digit. A non-numeric value becomes
                     ' "0" through Val.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & wkSQL普("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & wkSQL普("tb1_HCD") & " and TCD=" & wkSQL普("tb1_TCD"))).ToString("0")
 
                     ' Blank filler of 84 spaces.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
@@ -575,6 +576,9 @@ Partial Public Class FPDCLASSjH30
         Finally
             If wkSQL普 IsNot Nothing Then
                 wkSQL普.Dispose()
+            End If
+            If wkSQL特 IsNot Nothing Then
+                wkSQL特.Dispose()
             End If
         End Try
 
