@@ -38,7 +38,7 @@ Partial Public Class FPDCLASSjH30
 
         If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = "" Then
             strsql &= " where " &
-                " tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "' " &
+                " tb1.NENDO between '" & g開始年度.Replace("'", "''") & "' and '" & g終了年度.Replace("'", "''") & "' " &
                 "  and " &
                 "  tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString() & " " &
                 " and  " &
@@ -53,7 +53,7 @@ Partial Public Class FPDCLASSjH30
                 "  tb1.KBN='" & gKBN & "'"
         Else
         strsql &= " where " &
-            " tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "' " &
+            " tb1.NENDO between '" & g開始年度.Replace("'", "''") & "' and '" & g終了年度.Replace("'", "''") & "' " &
             "  and " &
             "  tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString() & " " &
             "  and  " &
@@ -116,10 +116,13 @@ Partial Public Class FPDCLASSjH30
                 "t5.DIV=05+10 AND t6.DIV=06+10"
 
                     ' クエリー実行()
+                    If dbReader2 IsNot Nothing Then
+                        dbReader2.Dispose()
+                    End If
                     dbReader2 = dbj.ExecuteSql2(strsql2)
 
                     Dim strary(60) As String
-                    If dbReader2.HasRows = True Then
+                    If dbReader2.Read() Then
 
                         If IsDBNull(dbReader2("t1_J0001")) = False Then '報告保険者 
                             strary(0) = dbReader2("t1_J0001")
@@ -457,6 +460,9 @@ Partial Public Class FPDCLASSjH30
 
             If dbReader IsNot Nothing Then
                 dbReader.Dispose()
+            End If
+            If dbReader2 IsNot Nothing Then
+                dbReader2.Dispose()
             End If
 
         End Try
