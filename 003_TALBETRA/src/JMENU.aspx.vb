@@ -629,7 +629,7 @@ Partial Public Class JMENU1
                 I = I + g有無f2(83)
 
                 ' 元量 20,22,23,24,25,26,27,28,29,64,65,66
-                I = I + g有無f3(1)
+                I = I + g有無f3(3)
                 I = I + g有無f3(4)
                 I = I + g有無f3(5)
                 I = I + g有無f3(21)
