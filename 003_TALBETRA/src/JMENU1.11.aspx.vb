@@ -64,9 +64,10 @@ Partial Public Class JMENU1
                 pt.J07015FS7()
                 pt.J07015FS8()
             Catch ex As Exception
-                ' The error is only shown, not rethrown, so the preview or CSV step below still
-                ' runs on whatever data was built before the failure.
+                ' The error is only shown, not rethrown, and the preview or CSV step below is
+                ' skipped so that it does not run on partially built data.
                 JMsgBox("準備処理　様式７－１（５）附表", ex.Message)
+                Exit Sub
             Finally
                 ' Runs on success and on failure alike, so pt is never left open after this block.
                 pt.Close()
@@ -176,6 +177,7 @@ Partial Public Class JMENU1
                 pt.J07016FS8()
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－１（６）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -278,6 +280,7 @@ Partial Public Class JMENU1
                 pt.J07021FS8()
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－２（１）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -343,6 +346,7 @@ Partial Public Class JMENU1
                 pt.J07021FZS8()
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－２（１）附表続紙", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -486,6 +490,7 @@ Partial Public Class JMENU1
                 pt.J07022FS8()
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－２（２）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
