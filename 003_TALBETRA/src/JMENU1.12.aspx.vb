@@ -72,6 +72,7 @@ Partial Public Class JMENU1
                 pt.J07023FS8()
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－２（３）附表", ex.Message)
+                Exit Sub
             Finally
                 ' pt is closed whether or not a step failed, and before any print or CSV step
                 ' starts.
