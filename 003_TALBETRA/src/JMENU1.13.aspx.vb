@@ -161,8 +161,8 @@ Partial Public Class JMENU1
             pt.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
             pt.gdiv = gdiv
             ' The steps run in order from S1 to S8, and only S1 to S4 take 複保F. An exception skips
-            ' the remaining steps, is shown through JMsgBox and is not rethrown, so the print or
-            ' CSV block below still runs.
+            ' the remaining steps, is shown through JMsgBox and is not rethrown, and the print and
+            ' CSV blocks below are then skipped.
             Try
 
                 pt.J07032FS1(Mn.複保F)
@@ -175,6 +175,7 @@ Partial Public Class JMENU1
                 pt.J07032FS8()
             Catch ex As Exception
                 Call JMsgBox("準備処理　様式７－３（２）附表", ex.Message)
+                Exit Sub
             Finally
                 ' pt is closed whether or not a step failed.
                 pt.Close()
