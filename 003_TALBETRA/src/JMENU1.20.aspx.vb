@@ -188,7 +188,7 @@ Partial Public Class JMENU1
     Private Function CSVFILE_NAME_SET(ByVal 複数様式 As String, ByVal SET表識別 As String, ByVal 様式名 As String, ByVal ファイル名 As String) As Boolean
 
         Const c_ERR = False      '異常終了
-        Const c_NOMAL = False    '正常終了
+        Const c_NOMAL = True     '正常終了
         Dim objDB As New OdbcDbIf
 
         Dim AP As Boolean = False
@@ -270,7 +270,9 @@ Partial Public Class JMENU1
                 End With
 
             Catch exp As Exception
-
+                System.Web.HttpContext.Current.Response.ClearHeaders()
+                System.Web.HttpContext.Current.Response.ContentEncoding = System.Text.Encoding.UTF8
+                JMsgBox("ダウンロード", exp.Message)
             End Try
 
         End If
