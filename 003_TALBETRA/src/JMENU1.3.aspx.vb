@@ -33,8 +33,8 @@ Partial Public Class JMENU1
                         gken = param(6)
                         ggap = param(7)
                         mst = param(8)
-                        gopt2 = param(10)
-                        gopt3 = param(12)
+                        If param.Length > 10 Then gopt2 = param(10)
+                        If param.Length > 12 Then gopt3 = param(12)
                     End If
                     '   clear parameter
                     Response.Cookies("klparam").Value = Nothing
