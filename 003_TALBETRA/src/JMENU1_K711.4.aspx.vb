@@ -257,7 +257,7 @@ Partial Public Class JMENU1_K711
             ' or an exception left the connection open.
             If Flg_Conn = True Then
                 db.Disconnect()
-                myReader.Dispose()
+                If myReader IsNot Nothing Then myReader.Dispose()
             End If
 
             ' Runs on every path, including Exit Sub and exceptions.
