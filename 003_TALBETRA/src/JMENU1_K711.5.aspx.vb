@@ -476,9 +476,10 @@ Partial Public Class JMENU1_K711
                 pt.J070111FS7("7111")
                 pt.J070111FS8("7111")
             Catch ex As Exception
-                ' A failure stops the remaining steps and is only shown as a message. In mode 4
-                ' printing and logging below still run.
+                ' A failure stops the remaining steps, is shown as a message, and nothing below
+                ' runs.
                 JMsgBox("準備処理　様式７－１（１－１）附表", ex.Message)
+                Exit Sub
             Finally
                 ' pt is closed whether the preparation succeeds or fails.
                 pt.Close()
