@@ -96,6 +96,7 @@ Partial Public Class JMENU1_K711
                 pt.J070112FS8("7117")
             Catch ex As Exception
                 Call JMsgBox("準備処理　様式７－１（１－７）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -207,6 +208,7 @@ Partial Public Class JMENU1_K711
                 pt.J070112FS8("7118")
             Catch ex As Exception
                 Call JMsgBox("準備処理　様式７－１（１－８）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -319,6 +321,7 @@ Partial Public Class JMENU1_K711
                 pt.J070112FS8("7119")
             Catch ex As Exception
                 Call JMsgBox("準備処理　様式７－１（１－９）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -431,6 +434,7 @@ Partial Public Class JMENU1_K711
                 pt.J070112FS8("711A")
             Catch ex As Exception
                 Call JMsgBox("準備処理　様式７－１（１－１０）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
