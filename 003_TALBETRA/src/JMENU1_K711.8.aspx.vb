@@ -87,6 +87,7 @@ Partial Public Class JMENU1_K711
 
 
             処理.Value = "出力処理"     'Button3_Click
+            Return True
         Catch ex As Exception
             MSG_STR.Value = ex.Message
             MSG_KBN.Value = "1"         'Web_MsgBox1
@@ -120,7 +121,11 @@ Partial Public Class JMENU1_K711
                 Response.Flush()
                 Response.SuppressContent = True
             Catch ex As Exception
-
+                Response.ClearHeaders()
+                Response.ContentEncoding = System.Text.Encoding.UTF8
+                Response.ClearContent()
+                MSG_STR.Value = ex.Message
+                MSG_KBN.Value = "1"                                 'Utility.vb WEB_MsgBox1
             End Try
         End If
         If 処理.Value = "出力処理" Then
@@ -482,6 +487,10 @@ Partial Public Class JMENU1_K711
 
         Catch ex As Exception
 
+            SysLock_Get = 1
+            pm.gLock = 1
+            Session("Param") = pm
+            JMsgBox("SysLock_Get ", ex.Message)
             Exit Function
 
         Finally
