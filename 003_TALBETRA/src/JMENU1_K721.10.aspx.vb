@@ -19,11 +19,14 @@ Partial Public Class JMENU1_K721
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
-                For C = 1 To 60
-                    mae.JIS前07("JISY08KF721", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, C, "7219", Mn.複保F, StHcd組, 887)
-                Next
-                mae.JIS前07("JISY08KF722", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7219", Mn.複保F, StHcd組, 887)
-                mae.Close()
+                Try
+                    For C = 1 To 60
+                        mae.JIS前07("JISY08KF721", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, C, "7219", Mn.複保F, StHcd組, 887)
+                    Next
+                    mae.JIS前07("JISY08KF722", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7219", Mn.複保F, StHcd組, 887)
+                Finally
+                    mae.Close()
+                End Try
                 kou.Open()
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
@@ -467,6 +470,9 @@ Partial Public Class JMENU1_K721
                     .SuppressContent = True
                 End With
             Catch ex As Exception
+                System.Web.HttpContext.Current.Response.ClearHeaders()
+                System.Web.HttpContext.Current.Response.ContentEncoding = System.Text.Encoding.UTF8
+                JMsgBox("ダウンロード", ex.Message)
             End Try
         End If
 
