@@ -225,7 +225,7 @@ Partial Public Class JMENU1_K721
             ' Connect only reaches Dispose, and a normal close is not repeated.
             If MsgFlg = True Then
                 odcDB.Disconnect()
-                readerSr.Dispose()
+                If readerSr IsNot Nothing Then readerSr.Dispose()
             End If
             ' The DB object is disposed on every path, whether or not a connection was opened.
             odcDB.Dispose()
