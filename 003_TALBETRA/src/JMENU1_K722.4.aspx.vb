@@ -221,7 +221,7 @@ Partial Public Class JMENU1_K722
         Finally
             If gConnectFlag Then
                 dbcls.Disconnect()
-                Rs.Dispose()
+                If Rs IsNot Nothing Then Rs.Dispose()
             End If
             dbcls.Dispose()
         End Try
