@@ -722,8 +722,8 @@ Partial Public Class JMENU1_K722
         End If
 
         ' Print and CSV both run preparation steps S1 to S8 first. If one fails, the message is
-        ' shown and pt is closed, but the method carries on, so the printing or CSV output below
-        ' still runs.
+        ' shown, pt is closed and the method returns, so the printing or CSV output below does
+        ' not run.
         If 処理4.Checked = True Or 処理5.Checked = True Then
             pt.Open()
             pt.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
@@ -742,6 +742,7 @@ Partial Public Class JMENU1_K722
                 pt.J070221FS8("7221")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－２（２－１）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
