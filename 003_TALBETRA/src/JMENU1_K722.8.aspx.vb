@@ -147,7 +147,10 @@ Partial Public Class JMENU1_K722
                     .SuppressContent = True
                 End With
             Catch ex As Exception
-
+                MSG_STR.Value = ex.Message
+                HttpContext.Current.Response.ClearHeaders()
+                HttpContext.Current.Response.ContentEncoding = System.Text.Encoding.UTF8
+                MSG_KBN.Value = "1"
             End Try
         End If
         If 処理.Value = "出力処理" Then
@@ -192,6 +195,7 @@ Partial Public Class JMENU1_K722
             Call System.IO.Directory.CreateDirectory(wPath & "\" & wDire)
 
             fcls.JISCNT = 0
+            CSV.Value = System.IO.Path.GetFileName(CSV.Value)
             Select Case 様式.Value
                 Case "JY070221F1" : Call fcls.JY070221F1CV(wPath & "\" & wDire & "\" & CSV.Value, wF1, wF2, w作表, "7221")
                 Case "JY070221" : Call fcls.JY070221CV(複数保険者, wPath & "\" & wDire & "\" & CSV.Value, wF1, wF2, w作表, "7221")
@@ -303,6 +307,9 @@ Partial Public Class JMENU1_K722
         Catch ex As Exception
             Call JMsgBox("県報告状態 ", ex.Message)
         Finally
+            If wRd IsNot Nothing Then
+                wRd.Dispose()
+            End If
             If wDBOK = True Then
                 wDbCn.Disconnect()
                 wDbCn.Dispose()
@@ -429,7 +436,10 @@ Partial Public Class JMENU1_K722
             Session("Param") = pm
 
         Catch ex As Exception
-
+            SysLock_Get = 1 '参照のみ
+            pm.gLock = 1
+            Session("Param") = pm
+            Call JMsgBox("SysLock_Get ", ex.Message)
         Finally
             If wRD IsNot Nothing Then
                 wRD.Dispose()
