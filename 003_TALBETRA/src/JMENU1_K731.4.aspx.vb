@@ -236,7 +236,7 @@ Partial Public Class JMENU1_K731
             If bConnFlg = True Then
                 ' Reached only when an exception came after Connect succeeded.
                 objDB.Disconnect()
-                dr.Dispose()
+                If Not dr Is Nothing Then dr.Dispose()
             End If
             ' Runs on every path, success or failure.
             objDB.Dispose()
