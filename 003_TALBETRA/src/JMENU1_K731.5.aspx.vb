@@ -649,10 +649,10 @@ Partial Public Class JMENU1_K731
         Prs_ボタンCtrl()
     End Sub
     Protected Sub HCD_TextChanged(sender As Object, e As EventArgs) Handles HCD.TextChanged
-        ' Non-numeric input falls back to the current insurer number. IsNumeric also accepts
-        ' decimals, which CInt rounds to even (e.g. 12.5 becomes 12), and a number beyond the
-        ' Integer range makes CInt throw.
-        If IsNumeric(HCD.Text) = False Then
+        ' Non-numeric input, or a number beyond the Integer range, falls back to the current
+        ' insurer number. IsNumeric also accepts decimals, which CInt rounds to even (e.g. 12.5
+        ' becomes 12).
+        If IsNumeric(HCD.Text) = False OrElse Math.Round(CDbl(HCD.Text)) > Integer.MaxValue OrElse Math.Round(CDbl(HCD.Text)) < Integer.MinValue Then
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
         End If
 
