@@ -64,9 +64,10 @@ Partial Public Class JMENU1_K731
                 pt.J070311FS7("7312")
                 pt.J070311FS8("7312")
             Catch ex As Exception
-                ' The error is shown and not rethrown. With 処理4, the print window, printed flag
-                ' and log below still follow a failed build.
+                ' The error is shown and the handler ends, so nothing below follows a failed
+                ' build.
                 JMsgBox("準備処理　様式７－３（１－２）附表", ex.Message)
+                Exit Sub
             Finally
                 ' Closing in Finally releases pt whether or not a build step throws.
                 pt.Close()
@@ -191,6 +192,7 @@ Partial Public Class JMENU1_K731
                 pt.J070311FS8("7313")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－３（１－３）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -303,6 +305,7 @@ Partial Public Class JMENU1_K731
                 pt.J070311FS8("7314")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－３（１－４）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -415,6 +418,7 @@ Partial Public Class JMENU1_K731
                 pt.J070311FS8("7315")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－３（１－５）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -528,6 +532,7 @@ Partial Public Class JMENU1_K731
                 pt.J070311FS8("7316")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－３（１－６）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
