@@ -110,6 +110,7 @@ Partial Public Class JMENU1_K731
                 pt.J070311FS8("7317")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－３（１－７）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -209,6 +210,7 @@ Partial Public Class JMENU1_K731
                 pt.J070311FS8("7318")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－３（１－８）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -307,6 +309,7 @@ Partial Public Class JMENU1_K731
                 pt.J070311FS8("7319")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－３（１－９）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -408,6 +411,7 @@ Partial Public Class JMENU1_K731
                 pt.J070311FS8("731A")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－３（１－１０）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
