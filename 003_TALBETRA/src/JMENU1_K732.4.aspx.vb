@@ -268,7 +268,9 @@ Partial Public Class JMENU1_K732
             If flg_Connected Then
                 Call objDbIf.Disconnect()
 
-                MyReader.Dispose()
+                If MyReader IsNot Nothing Then
+                    MyReader.Dispose()
+                End If
             End If
             ' objDbIf is disposed on every path, including a failed Connect.
             objDbIf.Dispose()
