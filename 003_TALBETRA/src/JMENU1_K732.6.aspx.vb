@@ -11,6 +11,7 @@ Partial Public Class JMENU1_K732
     '********************************************************************************
     Protected Sub 様070322F_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 様070322F.Click
         Dim i As Integer = 0
+        Dim 集計OK As Boolean = True
 
         ' Every call in this handler must get the same form code as this one. All annex buttons
         ' share the entry screen, the aggregation routines and the formula PDF, and only this code
@@ -74,6 +75,7 @@ Partial Public Class JMENU1_K732
                 pt.J070321FS8("7322")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－３（２－２）附表", ex.Message)
+                集計OK = False
 
             Finally
                 ' The print file is closed whether or not aggregation finished.
@@ -82,7 +84,7 @@ Partial Public Class JMENU1_K732
 
         End If
 
-        If 処理4.Checked = True Then
+        If 処理4.Checked = True AndAlso 集計OK Then
             ' Each button passes its own print selection number, from 96 to 104 on this page, and
             ' annex and main forms alternate. For example, （２－２）附表 is 96, （２－２） is 97 and （２－６）附表
             ' is 104. Keep each number tied to its button.
@@ -97,7 +99,7 @@ Partial Public Class JMENU1_K732
 
         ' The export uses the result of the aggregation above, which has already run because this
         ' option was checked.
-        If 処理5.Checked = True Then
+        If 処理5.Checked = True AndAlso 集計OK Then
             '様式7-3(2-2)附表
             CSVFILE_NAME_SET(Mn.複保F, "JY070322F1", "様式７－３（２－２）附表", "実様7-3(2-2)附.csv")
         End If
