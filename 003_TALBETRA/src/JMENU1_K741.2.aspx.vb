@@ -352,8 +352,8 @@ Partial Public Class JMENU1_K741
 
         ' ReDim Preserve keeps the array at upper bound 253 even if the session held a shorter
         ' one. Numbers with no checkbox keep their stored value.
+        ReDim Preserve Mn.選択F(選択数)
         For c1 As Integer = 1 To 選択数
-            ReDim Preserve Mn.選択F(c1)
 
             If CType(Me.Page.FindControl("SEL_" & c1.ToString("000")), CheckBox) IsNot Nothing Then
                 Mn.選択F(c1) = CInt(IIf(CType(Me.Page.FindControl("SEL_" & c1.ToString("000")), CheckBox).Checked, 1, 0))
