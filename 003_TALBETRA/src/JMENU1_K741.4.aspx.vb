@@ -219,7 +219,7 @@ Partial Public Class JMENU1_K741
             ' disconnect above.
             If Connected_db_input Then
                 db_input.Disconnect()
-                dr.Dispose()
+                If dr IsNot Nothing Then dr.Dispose()
             End If
             ' db_input is disposed on every path, including success and failure.
             db_input.Dispose()
