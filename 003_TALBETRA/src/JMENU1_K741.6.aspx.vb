@@ -76,8 +76,8 @@ Partial Public Class JMENU1_K741
             pt.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
             pt.gdiv = gdiv
             ' An exception from one builder skips the builders after it. It is shown through
-            ' JMsgBox and not rethrown, so the print or CSV branch below still runs on whatever
-            ' was built. Finally closes pt on both paths.
+            ' JMsgBox and not rethrown, and the handler then returns, so neither the print nor
+            ' the CSV branch below runs. Finally closes pt on both paths.
             Try
                 '請求書(1)
                 pt.J070411FS1(Mn.複保F, "7412")
@@ -97,6 +97,7 @@ Partial Public Class JMENU1_K741
                 pt.J070411FS8("7412")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－４（１－２）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
