@@ -18,11 +18,14 @@ Partial Public Class JMENU2
                 mae.Open()
                 ' JIS前 runs once for each index 1 to 36 on JISY08F21D, then once with index 0 on
                 ' JISY08F22D. All 37 calls share one mae Open/Close.
-                For i = 1 To 36
-                    mae.JIS前("JISY08F21D", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, i, Mn.複保F, 1, EdHcd市)
-                Next i
-                mae.JIS前("JISY08F22D", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市)
-                mae.Close()
+                Try
+                    For i = 1 To 36
+                        mae.JIS前("JISY08F21D", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, i, Mn.複保F, 1, EdHcd市)
+                    Next i
+                    mae.JIS前("JISY08F22D", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市)
+                Finally
+                    mae.Close()
+                End Try
                 kou.Open()
                 ' kou's key fields are set after Open and before the update calls, since those
                 ' calls pass only 0.
@@ -60,9 +63,10 @@ Partial Public Class JMENU2
                 pt.J07023FS7()
                 pt.J07023FS8()
             Catch ex As Exception
-                ' A failing step is reported through JMsgBox and not rethrown, so the print or CSV
-                ' branch below still runs on whatever the earlier steps produced.
+                ' A failing step is reported through JMsgBox and not rethrown, and the print or CSV
+                ' branch below is skipped.
                 JMsgBox("準備処理　様式７－２（３）附表", ex.Message)
+                Exit Sub
             Finally
                 ' Runs whether or not a step threw, so pt is closed on every path out of the Try.
                 pt.Close()
