@@ -13,13 +13,16 @@ Partial Public Class JMENU2
             ' the edit page without rebuilding the data.
             If gLock = 0 Then
                 mae.Open()
-                ' JIS前 is called once for each s from 1 to 36, then once more with 0 and a
-                ' different source name, which makes 37 calls in all on the one open mae.
-                For s = 1 To 36
-                    mae.JIS前("JISY08F31B", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, Mn.複保F, 1, EdHcd市)
-                Next
-                mae.JIS前("JISY08F32B", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市)
-                mae.Close()
+                Try
+                    ' JIS前 is called once for each s from 1 to 36, then once more with 0 and a
+                    ' different source name, which makes 37 calls in all on the one open mae.
+                    For s = 1 To 36
+                        mae.JIS前("JISY08F31B", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, Mn.複保F, 1, EdHcd市)
+                    Next
+                    mae.JIS前("JISY08F32B", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市)
+                Finally
+                    mae.Close()
+                End Try
 
                 kou.Open()
                 ' The update calls take only 0 as their argument, so the year, prefecture and
