@@ -280,6 +280,7 @@ Partial Public Class JMENU2
             CSV.Value = sFname
             様式名称.Value = sFname2
             処理.Value = "出力処理"
+            CSVFILE_NAME_SET = True
 
         Catch ex As Exception
             MSG_STR.Value = ex.Message
@@ -315,6 +316,10 @@ Partial Public Class JMENU2
                     .SuppressContent = True
                 End With
             Catch ex As System.Exception
+                System.Web.HttpContext.Current.Response.ClearHeaders()
+                System.Web.HttpContext.Current.Response.ContentEncoding = System.Text.Encoding.UTF8
+                LogWrite("JMENU2", System.Reflection.MethodBase.GetCurrentMethod().Name, ex)
+                JMsgBox("ダウンロード", ex.Message)
             End Try
         End If
 
