@@ -31,7 +31,7 @@ Partial Public Class JMENU2
                     gdiv = s(5)
                     gken = s(6)
                     ggap = s(7)
-                    gopt3 = s(12)
+                    gopt3 = If(s.Length > 12, s(12), "")
 
                 End If
                 Response.Cookies("klparam").Value = Nothing
