@@ -183,7 +183,7 @@ Partial Public Class JMENU2
             ' that is through an Exit Sub or an exception.
             If CnctFlg = True Then
                 cnDB.Disconnect()
-                dr.Dispose()
+                If dr IsNot Nothing Then dr.Dispose()
             End If
             ' The connection object is disposed on every path, whether or not a connection was
             ' made.
