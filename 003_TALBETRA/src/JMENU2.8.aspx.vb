@@ -35,10 +35,10 @@ Partial Public Class JMENU2
     ' 保険者 
     Protected Sub HCD_TextChanged(sender As Object, e As EventArgs) Handles HCD.TextChanged
 
-        ' A non-numeric entry falls back to the number already held. Page fields last for one
+        ' A non-numeric or out-of-range entry falls back to the number already held. Page fields last for one
         ' request only, so this is whatever the request loaded before the event ran. IsNumeric
         ' accepts fractions, and CInt then rounds them.
-        If Not IsNumeric(HCD.Text) Then HCD.Text = CStr(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ)
+        If Not IsNumeric(HCD.Text) OrElse CDbl(HCD.Text) < Integer.MinValue OrElse CDbl(HCD.Text) > Integer.MaxValue Then HCD.Text = CStr(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ)
         gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = CInt(HCD.Text)
         pm.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = CInt(HCD.Text)
         ' The number is written back to Session so that later requests, including the edit pages
