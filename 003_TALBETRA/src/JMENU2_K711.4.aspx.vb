@@ -118,7 +118,7 @@ Partial Public Class JMENU2_K711
         Finally
             If connected = True Then
                 dbif.Disconnect()
-                dr.Dispose()
+                If dr IsNot Nothing Then dr.Dispose()
             End If
             dbif.Dispose()
         End Try
