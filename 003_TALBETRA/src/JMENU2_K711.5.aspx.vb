@@ -280,6 +280,7 @@ Partial Public Class JMENU2_K711
                 pt.J070111FS8("7111")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－１（１－１）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
