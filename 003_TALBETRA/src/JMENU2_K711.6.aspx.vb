@@ -70,9 +70,10 @@ Partial Public Class JMENU2_K711
                 pt.J070112FS7("7114")
                 pt.J070112FS8("7114")
             Catch oExcept As Exception
-                ' The exception is shown but not rethrown, so the 処理4 print and 処理5 CSV steps
-                ' below still run after a failed preparation.
+                ' The exception is shown and the handler ends, so the 処理4 print and 処理5 CSV steps
+                ' below do not run after a failed preparation.
                 JMsgBox("準備処理　様式７－１（１－４）附表", oExcept.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
