@@ -406,7 +406,9 @@ Partial Public Class JMENU2_K711
                 res.SuppressContent = True
 
             Catch ex As Exception
-
+                Response.ClearHeaders()
+                Response.ContentEncoding = System.Text.Encoding.UTF8
+                JMsgBox("ダウンロード", ex.Message)
             End Try
 
         End If
