@@ -232,7 +232,7 @@ Partial Public Class JMENU2_K711
 
             db_reader = db_access.ExecuteSql2(sql, -1)
 
-            If db_reader.HasRows = True Then
+            If db_reader.Read() = True Then
                 If IsDBNull(db_reader("TALBETRA_YM")) = False Then
                     ' TALBETRA_YM is read as a year. A value Y becomes Y/01/01, and the year counts
                     ' as locked when that date is on or after gﾈﾝﾄﾞ.
@@ -257,12 +257,14 @@ Partial Public Class JMENU2_K711
                 SysLock_Get = 0
                 pm.gLock = 0
             End If
-            ' On any exception this line is skipped, so Session("Param") is not updated and the
-            ' function returns 0.
+            ' On any exception this line is skipped; the Catch block then stores the year as
+            ' locked in Session("Param") and the function returns 1.
             Session("Param") = pm
 
         Catch ex As Exception
-
+            SysLock_Get = 1
+            pm.gLock = 1
+            Session("Param") = pm
         Finally
             If db_reader IsNot Nothing Then
                 db_reader.Dispose()
