@@ -19,20 +19,26 @@ Partial Public Class JMENU2_K721
                 mae.Open()
                 ' JIS前07 runs for JISY08KF721 once for each s from 1 to 60, then once for
                 ' JISY08KF722 with 0. mae is closed before kou is opened.
-                For s = 1 To 60
-                    mae.JIS前07("JISY08KF721", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, "7216", Mn.複保F, StHcd組, 887)
-                Next s
-                mae.JIS前07("JISY08KF722", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7216", Mn.複保F, StHcd組, 887)
-                mae.Close()
+                Try
+                    For s = 1 To 60
+                        mae.JIS前07("JISY08KF721", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, "7216", Mn.複保F, StHcd組, 887)
+                    Next s
+                    mae.JIS前07("JISY08KF722", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7216", Mn.複保F, StHcd組, 887)
+                Finally
+                    mae.Close()
+                End Try
                 kou.Open()
                 ' kou reads the year and office numbers from its properties, so they must be set
                 ' before the update calls.
-                kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
-                kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
-                kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
-                kou.J070211F更1(0, "7216")
-                kou.J070211F更2(0, "7216")
-                kou.Close()
+                Try
+                    kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
+                    kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
+                    kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
+                    kou.J070211F更1(0, "7216")
+                    kou.J070211F更2(0, "7216")
+                Finally
+                    kou.Close()
+                End Try
             End If
             Response.Redirect("J070211F画.aspx")
         End If
@@ -101,18 +107,24 @@ Partial Public Class JMENU2_K721
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
-                For s = 1 To 60
-                    mae.JIS前07("JISY08KF721", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, "7216Z", Mn.複保F, StHcd組, 887)
-                Next s
-                mae.JIS前07("JISY08KF722", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7216Z", Mn.複保F, StHcd組, 887)
-                mae.Close()
+                Try
+                    For s = 1 To 60
+                        mae.JIS前07("JISY08KF721", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, "7216Z", Mn.複保F, StHcd組, 887)
+                    Next s
+                    mae.JIS前07("JISY08KF722", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7216Z", Mn.複保F, StHcd組, 887)
+                Finally
+                    mae.Close()
+                End Try
                 kou.Open()
-                kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
-                kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
-                kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
-                kou.J070211FZ更1(0, "7216Z")
-                kou.J070211FZ更2(0, "7216Z")
-                kou.Close()
+                Try
+                    kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
+                    kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
+                    kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
+                    kou.J070211FZ更1(0, "7216Z")
+                    kou.J070211FZ更2(0, "7216Z")
+                Finally
+                    kou.Close()
+                End Try
             End If
             Response.Redirect("J070211FZ画.aspx")
         End If
@@ -169,15 +181,21 @@ Partial Public Class JMENU2_K721
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
-                mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7216", Mn.複保F, StHcd組, 887)
-                mae.Close()
+                Try
+                    mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7216", Mn.複保F, StHcd組, 887)
+                Finally
+                    mae.Close()
+                End Try
                 kou.Open()
-                kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
-                kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
-                kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
-                ' The main update receives both the main code and its continuation code.
-                kou.J070211更(0, "7216", "7216Z")
-                kou.Close()
+                Try
+                    kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
+                    kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
+                    kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
+                    ' The main update receives both the main code and its continuation code.
+                    kou.J070211更(0, "7216", "7216Z")
+                Finally
+                    kou.Close()
+                End Try
             End If
             ' Redirect ends the response here, as it does in the supplementary handlers.
             Response.Redirect("J070211画.aspx")
@@ -211,18 +229,24 @@ Partial Public Class JMENU2_K721
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
-                For s = 1 To 60
-                    mae.JIS前07("JISY08KF721", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, "7217", Mn.複保F, StHcd組, 887)
-                Next s
-                mae.JIS前07("JISY08KF722", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7217", Mn.複保F, StHcd組, 887)
-                mae.Close()
+                Try
+                    For s = 1 To 60
+                        mae.JIS前07("JISY08KF721", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, "7217", Mn.複保F, StHcd組, 887)
+                    Next s
+                    mae.JIS前07("JISY08KF722", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7217", Mn.複保F, StHcd組, 887)
+                Finally
+                    mae.Close()
+                End Try
                 kou.Open()
-                kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
-                kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
-                kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
-                kou.J070211F更1(0, "7217")
-                kou.J070211F更2(0, "7217")
-                kou.Close()
+                Try
+                    kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
+                    kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
+                    kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
+                    kou.J070211F更1(0, "7217")
+                    kou.J070211F更2(0, "7217")
+                Finally
+                    kou.Close()
+                End Try
             End If
             ' Sheets 1-6, 1-7 and 1-8 use the same edit page; only the code passed to the steps
             ' above differs.
@@ -283,18 +307,24 @@ Partial Public Class JMENU2_K721
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
-                For s = 1 To 60
-                    mae.JIS前07("JISY08KF721", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, "7217Z", Mn.複保F, StHcd組, 887)
-                Next s
-                mae.JIS前07("JISY08KF722", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7217Z", Mn.複保F, StHcd組, 887)
-                mae.Close()
+                Try
+                    For s = 1 To 60
+                        mae.JIS前07("JISY08KF721", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, "7217Z", Mn.複保F, StHcd組, 887)
+                    Next s
+                    mae.JIS前07("JISY08KF722", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7217Z", Mn.複保F, StHcd組, 887)
+                Finally
+                    mae.Close()
+                End Try
                 kou.Open()
-                kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
-                kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
-                kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
-                kou.J070211FZ更1(0, "7217Z")
-                kou.J070211FZ更2(0, "7217Z")
-                kou.Close()
+                Try
+                    kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
+                    kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
+                    kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
+                    kou.J070211FZ更1(0, "7217Z")
+                    kou.J070211FZ更2(0, "7217Z")
+                Finally
+                    kou.Close()
+                End Try
             End If
             Response.Redirect("J070211FZ画.aspx")
         End If
@@ -352,15 +382,21 @@ Partial Public Class JMENU2_K721
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
-                mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7217", Mn.複保F, StHcd組, 887)
-                mae.Close()
+                Try
+                    mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7217", Mn.複保F, StHcd組, 887)
+                Finally
+                    mae.Close()
+                End Try
                 kou.Open()
-                kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
-                kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
-                kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
-                ' As with 1-6, the main update receives the continuation code "7217Z" too.
-                kou.J070211更(0, "7217", "7217Z")
-                kou.Close()
+                Try
+                    kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
+                    kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
+                    kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
+                    ' As with 1-6, the main update receives the continuation code "7217Z" too.
+                    kou.J070211更(0, "7217", "7217Z")
+                Finally
+                    kou.Close()
+                End Try
             End If
             Response.Redirect("J070211画.aspx")
         End If
@@ -393,18 +429,24 @@ Partial Public Class JMENU2_K721
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
-                For s = 1 To 60
-                    mae.JIS前07("JISY08KF721", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, "7218", Mn.複保F, StHcd組, 887)
-                Next s
-                mae.JIS前07("JISY08KF722", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7218", Mn.複保F, StHcd組, 887)
-                mae.Close()
+                Try
+                    For s = 1 To 60
+                        mae.JIS前07("JISY08KF721", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, "7218", Mn.複保F, StHcd組, 887)
+                    Next s
+                    mae.JIS前07("JISY08KF722", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7218", Mn.複保F, StHcd組, 887)
+                Finally
+                    mae.Close()
+                End Try
                 kou.Open()
-                kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
-                kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
-                kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
-                kou.J070211F更1(0, "7218")
-                kou.J070211F更2(0, "7218")
-                kou.Close()
+                Try
+                    kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
+                    kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
+                    kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
+                    kou.J070211F更1(0, "7218")
+                    kou.J070211F更2(0, "7218")
+                Finally
+                    kou.Close()
+                End Try
             End If
             Response.Redirect("J070211F画.aspx")
         End If
@@ -459,18 +501,24 @@ Partial Public Class JMENU2_K721
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
-                For s = 1 To 60
-                    mae.JIS前07("JISY08KF721", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, "7218Z", Mn.複保F, StHcd組, 887)
-                Next s
-                mae.JIS前07("JISY08KF722", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7218Z", Mn.複保F, StHcd組, 887)
-                mae.Close()
+                Try
+                    For s = 1 To 60
+                        mae.JIS前07("JISY08KF721", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, "7218Z", Mn.複保F, StHcd組, 887)
+                    Next s
+                    mae.JIS前07("JISY08KF722", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7218Z", Mn.複保F, StHcd組, 887)
+                Finally
+                    mae.Close()
+                End Try
                 kou.Open()
-                kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
-                kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
-                kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
-                kou.J070211FZ更1(0, "7218Z")
-                kou.J070211FZ更2(0, "7218Z")
-                kou.Close()
+                Try
+                    kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
+                    kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
+                    kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
+                    kou.J070211FZ更1(0, "7218Z")
+                    kou.J070211FZ更2(0, "7218Z")
+                Finally
+                    kou.Close()
+                End Try
             End If
             Response.Redirect("J070211FZ画.aspx")
         End If
