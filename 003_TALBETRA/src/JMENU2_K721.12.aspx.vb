@@ -53,6 +53,10 @@ Partial Public Class JMENU2_K721
                     .SuppressContent = True
                 End With
             Catch ex As Exception
+                Response.ClearHeaders()
+                Response.ContentEncoding = System.Text.Encoding.UTF8
+                MSG_STR.Value = ex.Message
+                MSG_KBN.Value = "1"
 
             End Try
         End If
@@ -300,8 +304,8 @@ Partial Public Class JMENU2_K721
         Dim dbstr As String = ""
         Dim wDatime2 As String = ""
 
-        ' Starts at 0, so an exception returns "unlocked". It also skips the Session write,
-        ' leaving Session("Param") as it was.
+        ' Starts at 0; an exception sets it to 1 ("locked"), stores that in Session("Param") and
+        ' shows the error.
         SysLock_Get = 0
         pm.gLock = 0
 
@@ -326,7 +330,7 @@ Partial Public Class JMENU2_K721
 
             dbReader = cn.ExecuteSql2(dbstr, -1)
 
-            If dbReader.HasRows Then
+            If dbReader.Read() Then
                 If Not (IsDBNull(dbReader("TALBETRA_YM"))) Then
                     ' TALBETRA_YM is read as a year. For year Y the lock is on when Y/01/01 is on or
                     ' after gﾈﾝﾄﾞ.
@@ -356,6 +360,11 @@ Partial Public Class JMENU2_K721
             Session("Param") = pm
 
         Catch ex As Exception
+            SysLock_Get = 1
+            pm.gLock = 1
+            Session("Param") = pm
+            MSG_STR.Value = ex.Message
+            MSG_KBN.Value = "1"
 
         Finally
             If dbReader IsNot Nothing Then
