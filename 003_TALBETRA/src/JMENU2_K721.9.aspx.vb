@@ -24,6 +24,7 @@ Partial Public Class JMENU2_K721
             ' is and goes straight to the redirect.
             If gLock = 0 Then
                 mae.Open()
+                Try
                 ' The JISY08KF721 call runs sixty times, with i going from 1 to 60. It is followed
                 ' by one JISY08KF722 call with 0. Every call, and the kou calls after them, carry
                 ' the same form code.
@@ -33,12 +34,15 @@ Partial Public Class JMENU2_K721
 
                 Next
                 mae.JIS前07("JISY08KF722", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7213Z", Mn.複保F, StHcd組, 887)
+                Finally
                 ' mae is closed before kou is opened, so the two are never open together in this
                 ' handler. The kou updates start only after every mae call has returned.
                 mae.Close()
+                End Try
 
 
                 kou.Open()
+                Try
 
 
                 ' The update calls receive only 0 and the form code, so kou's year, prefecture and
@@ -48,8 +52,10 @@ Partial Public Class JMENU2_K721
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070211FZ更1(0, "7213Z")
                 kou.J070211FZ更2(0, "7213Z")
+                Finally
                 '処理制御 資源化資産
                 kou.Close()
+                End Try
             End If
             ' Response.Redirect ends the request here, so when 処理2 is checked the prepare, print,
             ' CSV and PDF branches below never run. The redirect also runs when gLock is nonzero,
