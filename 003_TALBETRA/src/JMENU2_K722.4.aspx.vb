@@ -178,7 +178,9 @@ Partial Public Class JMENU2_K722
         Finally
             If DbConnect Then
                 db_access.Disconnect()
-                dr.Dispose()
+                If dr IsNot Nothing Then
+                    dr.Dispose()
+                End If
             End If
 
             ' This runs on every path, including when Connect itself failed and DbConnect was
