@@ -23,6 +23,7 @@ Partial Public Class JMENU2_K722
             ' to the edit screen, with the data left as it stands.
             If gLock = 0 Then
                 mae.Open()
+                Try
 
                 ' JISY08KF721 runs once for each q from 1 to 36. Only after all of those does
                 ' JISY08KF722 run once with 0.
@@ -33,9 +34,12 @@ Partial Public Class JMENU2_K722
 
                 ' mae is closed before kou is opened, so the two are never open at the same time
                 ' in this handler.
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
 
                 ' The update calls read these fields, so they must be assigned before J070221F更1
                 ' and J070221F更2.
@@ -45,7 +49,9 @@ Partial Public Class JMENU2_K722
                 kou.J070221F更1(0, "7224")
                 kou.J070221F更2(0, "7224")
 
+                Finally
                 kou.Close()
+                End Try
             End If
             ' Response.Redirect ends the request here. When 処理2 is checked, none of the print, CSV
             ' or formula branches below run. Every 附表 form on this screen shares J070221F画.aspx.
@@ -77,6 +83,7 @@ Partial Public Class JMENU2_K722
                 pt.J070221FS8("7224")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－２（２－４）附表", ex.Message)
+                Exit Sub
             Finally
                 ' Closing in Finally releases pt whether or not a step threw.
                 pt.Close()
