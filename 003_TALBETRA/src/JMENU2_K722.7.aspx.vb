@@ -98,6 +98,7 @@ Partial Public Class JMENU2_K722
                 Call pt.J070221FS8("7229")
             Catch ex As Exception
                 Call JMsgBox("準備処理　様式７－２（２－９）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -476,6 +477,10 @@ Partial Public Class JMENU2_K722
 
                 Response.SuppressContent = True
             Catch ex As Exception
+                Response.Clear()
+                Response.ClearHeaders()
+                Response.ContentEncoding = System.Text.Encoding.UTF8
+                Call JMsgBox("ダウンロード", ex.Message)
             End Try
         End If
         '****************************************************************
