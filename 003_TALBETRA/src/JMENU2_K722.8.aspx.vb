@@ -261,8 +261,7 @@ Partial Public Class JMENU2_K722
         Dim wSql As String = ""
         Dim wYM As String = ""
 
-        ' Both results start at 0, so an exception leaves the period unlocked and Session("Param")
-        ' unchanged.
+        ' Both results start at 0; an exception sets them to 1 (locked) in Session("Param") too.
         SysLock_Get = 0
         pm.gLock = 0
         Try
@@ -281,7 +280,7 @@ Partial Public Class JMENU2_K722
 
             wRec = dbKyo.ExecuteSql2(wSql, -1)
 
-            If wRec.HasRows = True Then
+            If wRec.Read() = True Then
                 If Not IsDBNull(wRec.Item("TALBETRA_YM")) Then
                     wYM = wRec.Item("TALBETRA_YM") & "/01/01"
                 Else
@@ -306,6 +305,9 @@ Partial Public Class JMENU2_K722
             Session("Param") = pm
 
         Catch ex As Exception
+            SysLock_Get = 1 : pm.gLock = 1 : Session("Param") = pm
+            MSG_STR.Value = ex.Message
+            MSG_KBN.Value = "1"
         Finally
             If wRec IsNot Nothing Then wRec.Dispose()
             dbKyo.Dispose() : dbKyo.Disconnect()
