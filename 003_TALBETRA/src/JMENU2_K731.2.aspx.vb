@@ -332,7 +332,7 @@ Partial Public Class JMENU2_K731
             ReDim Preserve Mn.選択F(i)
             If CType(Page.FindControl("SEL_" & i.ToString("000")), CheckBox) Is Nothing Then
             Else
-                Mn.選択F(i) = IIf(CType(Page.FindControl("SEL_" & i.ToString("000")), CheckBox).Checked = 1, 1, 0)
+                Mn.選択F(i) = IIf(CType(Page.FindControl("SEL_" & i.ToString("000")), CheckBox).Checked = True, 1, 0)
             End If
 
         Next i
