@@ -147,7 +147,7 @@ Partial Public Class JMENU2_K731
             ' the connection and reader are released here.
             If swOpen = True Then
                 cnDB.Disconnect()
-                dtrRd.Dispose()
+                If dtrRd IsNot Nothing Then dtrRd.Dispose()
             End If
             ' Runs on every path, including a failed Connect.
             cnDB.Dispose()
