@@ -353,8 +353,8 @@ Partial Public Class JMENU2_K731
             pt.gﾈﾝｹﾞﾂ = gﾈﾝｹﾞﾂ
             pt.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
             pt.gdiv = gdiv
-            ' A failure in any S step is only shown as a message. pt is still closed, and the
-            ' print or CSV steps below still run.
+            ' A failure in any S step is shown as a message. pt is still closed, and the
+            ' print or CSV steps below are skipped.
             Try
                 pt.J070311FS1(Mn.複保F, "7311")
                 pt.J070311FS2(Mn.複保F, "7311")
@@ -366,6 +366,7 @@ Partial Public Class JMENU2_K731
                 pt.J070311FS8("7311")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－３（１－１）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
