@@ -9,14 +9,20 @@ Partial Public Class JMENU2_K731
         If 処理2.Checked = True Then 'データ処理
             If gLock = 0 Then
                 mae.Open()
-                mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7318", Mn.複保F, StHcd組, 887)
-                mae.Close()
+                Try
+                    mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7318", Mn.複保F, StHcd組, 887)
+                Finally
+                    mae.Close()
+                End Try
                 kou.Open()
-                kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
-                kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
-                kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
-                kou.J070311更(0, "7318")
-                kou.Close()
+                Try
+                    kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
+                    kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
+                    kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
+                    kou.J070311更(0, "7318")
+                Finally
+                    kou.Close()
+                End Try
             End If
             Response.Redirect("J070311画.aspx")
         End If
@@ -50,18 +56,24 @@ Partial Public Class JMENU2_K731
         If 処理2.Checked = True Then 'データ処理
             If gLock = 0 Then
                 mae.Open()
-                For I = 1 To 36
-                    mae.JIS前07("JISY08KF731", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, I, "7319", Mn.複保F, StHcd組, 887)
-                Next I
-                mae.JIS前07("JISY08KF732", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7319", Mn.複保F, StHcd組, 887)
-                mae.Close()
+                Try
+                    For I = 1 To 36
+                        mae.JIS前07("JISY08KF731", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, I, "7319", Mn.複保F, StHcd組, 887)
+                    Next I
+                    mae.JIS前07("JISY08KF732", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7319", Mn.複保F, StHcd組, 887)
+                Finally
+                    mae.Close()
+                End Try
                 kou.Open()
-                kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
-                kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
-                kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
-                kou.J070311F更1(0, "7319")
-                kou.J070311F更2(0, "7319")
-                kou.Close()
+                Try
+                    kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
+                    kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
+                    kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
+                    kou.J070311F更1(0, "7319")
+                    kou.J070311F更2(0, "7319")
+                Finally
+                    kou.Close()
+                End Try
             End If
             Response.Redirect("J070311F画.aspx")
         End If
@@ -115,14 +127,20 @@ Partial Public Class JMENU2_K731
         If 処理2.Checked = True Then 'データ処理
             If gLock = 0 Then
                 mae.Open()
-                mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7319", Mn.複保F, StHcd組, 887)
-                mae.Close()
+                Try
+                    mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7319", Mn.複保F, StHcd組, 887)
+                Finally
+                    mae.Close()
+                End Try
                 kou.Open()
-                kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
-                kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
-                kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
-                kou.J070311更(0, "7319")
-                kou.Close()
+                Try
+                    kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
+                    kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
+                    kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
+                    kou.J070311更(0, "7319")
+                Finally
+                    kou.Close()
+                End Try
             End If
             Response.Redirect("J070311画.aspx")
         End If
@@ -153,18 +171,24 @@ Partial Public Class JMENU2_K731
         If 処理2.Checked = True Then 'データ処理
             If gLock = 0 Then
                 mae.Open()
-                For I = 1 To 36
-                    mae.JIS前07("JISY08KF731", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, I, "731A", Mn.複保F, StHcd組, 887)
-                Next I
-                mae.JIS前07("JISY08KF732", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "731A", Mn.複保F, StHcd組, 887)
-                mae.Close()
+                Try
+                    For I = 1 To 36
+                        mae.JIS前07("JISY08KF731", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, I, "731A", Mn.複保F, StHcd組, 887)
+                    Next I
+                    mae.JIS前07("JISY08KF732", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "731A", Mn.複保F, StHcd組, 887)
+                Finally
+                    mae.Close()
+                End Try
                 kou.Open()
-                kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
-                kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
-                kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
-                kou.J070311F更1(0, "731A")
-                kou.J070311F更2(0, "731A")
-                kou.Close()
+                Try
+                    kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
+                    kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
+                    kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
+                    kou.J070311F更1(0, "731A")
+                    kou.J070311F更2(0, "731A")
+                Finally
+                    kou.Close()
+                End Try
             End If
             Response.Redirect("J070311F画.aspx")
         End If
@@ -218,14 +242,20 @@ Partial Public Class JMENU2_K731
         If 処理2.Checked = True Then 'データ処理
             If gLock = 0 Then
                 mae.Open()
-                mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "731A", Mn.複保F, StHcd組, 887)
-                mae.Close()
+                Try
+                    mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "731A", Mn.複保F, StHcd組, 887)
+                Finally
+                    mae.Close()
+                End Try
                 kou.Open()
-                kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
-                kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
-                kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
-                kou.J070311更(0, "731A")
-                kou.Close()
+                Try
+                    kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
+                    kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
+                    kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
+                    kou.J070311更(0, "731A")
+                Finally
+                    kou.Close()
+                End Try
             End If
             Response.Redirect("J070311画.aspx")
         End If
@@ -388,11 +418,11 @@ Partial Public Class JMENU2_K731
         Catch ex As Exception
             MSG_STR.Value = ex.Message
             MSG_KBN.Value = "1"
-            rts = False
+            ret = False
         Finally
         End Try
 
-        Return rts
+        Return ret
     End Function
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
@@ -419,7 +449,9 @@ Partial Public Class JMENU2_K731
                     .SuppressContent = True
                 End With
             Catch ex As Exception
-
+                HttpContext.Current.Response.ClearHeaders()
+                HttpContext.Current.Response.ContentEncoding = System.Text.Encoding.UTF8
+                JMsgBox("ダウンロード", ex.Message)
             End Try
         End If
 
