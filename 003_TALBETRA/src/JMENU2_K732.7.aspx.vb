@@ -503,6 +503,10 @@ Partial Public Class JMENU2_K732
                 res.Flush()
                 res.SuppressContent = True
             Catch ex As Exception
+                Response.Clear()
+                Response.ClearHeaders()
+                Response.ContentEncoding = System.Text.Encoding.UTF8
+                JMsgBox("ダウンロード処理", ex.Message)
             End Try
 
         End If
