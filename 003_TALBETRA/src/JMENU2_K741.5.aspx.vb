@@ -293,9 +293,9 @@ Partial Public Class JMENU2_K741
 
         ' Non-numeric input falls back to the current insurer number, so the Integer conversion
         ' below does not fail on text. IsNumeric also accepts decimals such as 12.5, which CType
-        ' rounds to 12 using banker's rounding. It also accepts numbers beyond the Integer range,
-        ' which make the conversion throw an OverflowException.
-        If IsNumeric(HCD.Text) = False Then         '数値でない場合は、ホームにする
+        ' rounds to 12 using banker's rounding. Numbers beyond the Integer range also fall back
+        ' to the current insurer number.
+        If IsNumeric(HCD.Text) = False OrElse CDbl(HCD.Text) > Integer.MaxValue OrElse CDbl(HCD.Text) < Integer.MinValue Then         '数値でない場合は、ホームにする
             HCD.Text = CType(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, String)
         End If
         ' The page field and the session parameter object both take the new number, so later
