@@ -98,6 +98,7 @@ Partial Public Class JMENU2_K741
 
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－４（１－９）附表", ex.Message)
+                Exit Sub
 
             Finally
                 pt.Close()
@@ -227,6 +228,7 @@ Partial Public Class JMENU2_K741
 
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－４（１－１０）附表", ex.Message)
+                Exit Sub
 
             Finally
                 pt.Close()
@@ -514,6 +516,10 @@ Partial Public Class JMENU2_K741
                 objResponse.SuppressContent = True
 
             Catch ex As Exception
+                Response.Clear()
+                Response.ClearHeaders()
+                Response.ContentEncoding = System.Text.Encoding.UTF8
+                JMsgBox("ダウンロード", ex.Message)
 
             End Try
 
