@@ -225,9 +225,9 @@ Partial Public Class JMENU2_K741
     End Sub
 
     ''' <summary>
-    ''' Returns 1, and sets pm.gLock to 1, only when KLSYSLOCK holds a year at or after gﾈﾝﾄﾞ for
-    ''' this prefecture and this user's HCD. A missing row, NULL, or a value that isn't a date means
-    ''' 0.
+    ''' Returns 1, and sets pm.gLock to 1, when KLSYSLOCK holds a year at or after gﾈﾝﾄﾞ for
+    ''' this prefecture and this user's HCD, or when the lookup fails. A missing row, NULL, or a
+    ''' value that isn't a date means 0.
     ''' </summary>
     Protected Function SysLock_Get() As Integer
 
@@ -256,7 +256,7 @@ Partial Public Class JMENU2_K741
 
             drKyo = odbcDb.ExecuteSql2(sqlstr, -1)
 
-            If drKyo.HasRows Then
+            If drKyo.HasRows AndAlso drKyo.Read() Then
 
                 If Not IsDBNull(drKyo("TALBETRA_YM")) Then
                     ' The column value gets "/01/01" added and is compared as January 1 of that
@@ -292,11 +292,15 @@ Partial Public Class JMENU2_K741
 
             End If
 
-            ' If anything above throws, the exception is swallowed. The function then returns 0
-            ' and Session("Param") is not updated.
+            ' If anything above throws, the function returns 1 and pm.gLock is set to 1, so the
+            ' year is treated as locked.
             Session("Param") = pm
 
         Catch ex As Exception
+
+            SysLock_Get = 1
+            pm.gLock = 1
+            Session("Param") = pm
 
         Finally
 
