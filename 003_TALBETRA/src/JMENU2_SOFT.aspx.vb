@@ -90,8 +90,8 @@ Partial Public Class JMENU2
         Dim wRetc As New Integer
 
         wRetc = 0
-        ' The lock is reset before the query. A missing row, a null value or an exception
-        ' therefore leaves the year unlocked and returns 0.
+        ' The lock is reset before the query. A missing row or a null value therefore leaves
+        ' the year unlocked and returns 0, and an exception leaves it locked and returns 1.
         pm.gLock = 0
         Try
 
@@ -108,7 +108,7 @@ Partial Public Class JMENU2
             sql += "   and HCD = (select HCD from KLUSER where ID = '" & Replace(guserid, "'", "''") & "')"
             sql += ";"
             dr = cn.ExecuteSql2(sql, -1)
-            If dr.HasRows Then
+            If dr.HasRows AndAlso dr.Read() Then
                 If Not IsDBNull(dr("TALBETRA_YM")) Then
                     ' TALBETRA_YM is turned into January 1st of that year, for example "2020" becomes
                     ' "2020/01/01". A value that already holds a month no longer forms a date.
@@ -134,6 +134,8 @@ Partial Public Class JMENU2
             Session("Param") = pm
 
         Catch ex As Exception
+            wRetc = 1
+            pm.gLock = 1
 
         Finally
             If dr IsNot Nothing Then
