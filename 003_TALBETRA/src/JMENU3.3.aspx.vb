@@ -30,7 +30,7 @@ Partial Public Class JMENU3
                         gken = aryparam(6)
                         ggap = aryparam(7)
                         bf = CInt(aryparam(8))
-                        gopt3 = aryparam(12)
+                        If aryparam.Length > 12 Then gopt3 = aryparam(12)
                     End If
 
                     pm.gklpara = klpara
@@ -226,7 +226,7 @@ Partial Public Class JMENU3
                 Dim aryMsg As String()
                 aryMsg = Split(msg, ",")
 
-                JMsgBox2(aryMsg(0), aryMsg(1))
+                JMsgBox2(aryMsg(0), If(aryMsg.Length > 1, aryMsg(1), ""))
 
             End If
 
