@@ -267,6 +267,8 @@ Partial Class JMENU3
 
                 Response.Redirect(url)
 
+            Catch ex As System.Threading.ThreadAbortException
+                Throw
             Catch ex As Exception
                 ' A failure is shown in a message box and the page stays where it is. A log line
                 ' already written by Log_Put is not undone.
