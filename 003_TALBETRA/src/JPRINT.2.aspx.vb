@@ -185,7 +185,7 @@ Partial Public Class JPRINT
                 pt.J07011FS7()
                 pt.J07011FS8()
                 ' Close is on the normal path only. If a step throws, the Catch is entered without
-                ' this call, and the Finally closes pr1, not pt.
+                ' this call; the Catch then closes pt, and the Finally closes pr1.
                 pt.Close()
                 ' The print runs after pt.Close. A False result drops this form even though its
                 ' eight steps have already run.
@@ -3725,6 +3725,12 @@ Partial Public Class JPRINT
             ' are not merged, and their paths are dropped with mfiles. Here + joins two strings,
             ' with the same result as &.
             wmsg = "9," + ex.Message
+            ' pt may already be closed or never opened here, so an error from this Close is
+            ' ignored and the status 9 result stands.
+            Try
+                pt.Close()
+            Catch
+            End Try
         Finally
             ' Runs on every path, including after the Catch. An exception thrown by pr1.Close
             ' itself is outside the Catch and leaves the method without a return value.
