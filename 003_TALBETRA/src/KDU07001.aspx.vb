@@ -108,7 +108,7 @@ Partial Public Class FPDCLASSjH30
                                 ' The business name is looked up by year and code with 区分=2.
                                 ' XNENDO is always eight digits here, so only a blank code selects
                                 ' the empty name.
-                                SQL += ",J0010 = '" + Replace(Refer("附表事業名", "中名称", "NENDO='" + wNENDO + "' AND 区分=2 AND CD='" + Replace(T23JIG, "'", "''") + "'"), "'", "''") + "'" '    -----------------------項目定義［１・事業名]
+                                SQL += ",J0010 = '" + Replace(Refer("附表事業名", "中名称", "NENDO='" + wNENDO + "' AND 区分=2 AND CD='" + Replace(T23JIG.Trim, "'", "''") + "'"), "'", "''") + "'" '    -----------------------項目定義［１・事業名]
                             Else
                                 SQL += ",J0010 = ''" '                                           -----------------------項目定義［１・事業名]
                             End If
