@@ -122,6 +122,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' The detail query runs once per main row, so N matching main rows mean N+1
                     ' queries in total.
+                    If mReader IsNot Nothing Then mReader.Dispose()
                     mReader = dbj.ExecuteSql2(strMSQL)
                     ' Declared inside the loop, so each main row starts with a new array of
                     ' Nothing and no value carries over from the previous insurer. Slot 10*(k-1)+j
@@ -417,7 +418,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd") '現在のシステム日付を設定すること
                     ' Val turns a non-numeric lookup result into 0. A value of 10 or more gives
                     ' more than one character.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader("tb1_HCD") & " and TCD=" & dbReader("tb1_TCD"))).ToString("0")
 
                     ' Filler of 84 spaces. This function sets no columns between 6 and 47.
                     JISYFDW(6, OUTCNT) = Space(84) 'モメル
@@ -833,6 +834,7 @@ Partial Public Class FPDCLASSjH30
         Finally
             ' Closes the main reader whether the loop finished or threw.
             If dbReader IsNot Nothing Then dbReader.Dispose()
+            If mReader IsNot Nothing Then mReader.Dispose()
         End Try
 
         ' Reached on every normal exit, including when no rows match, so the result is always
