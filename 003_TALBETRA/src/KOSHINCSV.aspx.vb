@@ -124,6 +124,9 @@ Partial Public Class FPDCLASSjH30
                                & " AND t6.DIV=06+23"
 
                     ' Opened once for each totals row, while the outer reader is still open.
+                    If Not dbdtr1 Is Nothing Then
+                        dbdtr1.Dispose()
+                    End If
                     dbdtr1 = dbj.ExecuteSql2(sqlstr)
 
                     ' Slots 0 to 59 hold ten values per category row, at index (category - 1) * 10
@@ -414,10 +417,10 @@ Partial Public Class FPDCLASSjH30
                     ' same year differs from day to day.
                     JISYFDW(4, OUTCNT) = Date.Today().ToString("yyMMdd")     ' データ年月日
 
-                    ' The condition passed to Refer2 names HCD only. Val gives 0 for text that
+                    ' The condition passed to Refer2 names HCD and TCD. Val gives 0 for text that
                     ' does not start with a number. The "0" format writes at least one digit and
                     ' does not limit the width.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbdtr.Item("tb1_HCD"))).ToString("0")     ' 地域区分
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbdtr.Item("tb1_HCD") & " and TCD=" & dbdtr.Item("tb1_TCD"))).ToString("0")     ' 地域区分
                     ' A fixed block of 84 spaces that keeps the positions of the following fields
                     ' in the record.
                     JISYFDW(6, OUTCNT) = StrDup(84, " ")       '84ﾊﾞｲﾄﾌｨﾗｰ
@@ -533,6 +536,9 @@ Partial Public Class FPDCLASSjH30
         Finally
             ' Runs on both success and failure, so the outer reader is released even when a field
             ' fails to format.
+            If Not dbdtr1 Is Nothing Then
+                dbdtr1.Dispose()
+            End If
             If Not dbdtr Is Nothing Then
                 dbdtr.Dispose()
             End If
