@@ -107,6 +107,7 @@ Partial Class FPDCLASSjH30
                                "t1.TCD=" & rs.Item("tb1_TCD") & _
                                " AND t1.HCD=" & rs.Item("tb1_HCD")
                     strSQL2 &= " AND t1.DIV=01+10 AND t2.DIV=02+10 AND t3.DIV=03+10 AND t4.DIV=04+10 AND t5.DIV=05+10 AND t6.DIV=06+10"
+                    If rs2 IsNot Nothing Then rs2.Dispose()
                     rs2 = dbj.ExecuteSql2(strSQL2)
 
 
@@ -114,7 +115,7 @@ Partial Class FPDCLASSjH30
                     Dim strTemp(60) As String
 
                     '最終月の値を採用
-                    If rs2.HasRows Then
+                    If rs2.Read Then
                         If IsDBNull(rs2!t1_J0001) = False Then strTemp(0) = rs2!t1_J0001
                         If IsDBNull(rs2!t1_J0011) = False Then strTemp(1) = rs2!t1_J0011
                         If IsDBNull(rs2!t1_J0012) = False Then strTemp(2) = rs2!t1_J0012
@@ -350,6 +351,7 @@ Partial Class FPDCLASSjH30
         Catch oExcept As System.Exception
             Throw New Exception("DJOY08032F03 " + oExcept.Message, oExcept)
         Finally
+            If rs2 IsNot Nothing Then rs2.Dispose()
             If rs IsNot Nothing Then rs.Dispose()
         End Try
 
