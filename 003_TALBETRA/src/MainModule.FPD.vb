@@ -219,6 +219,8 @@ Partial Public Class FPDCLASSjH30
                         If Not IsDBNull(rs2("t1_J2221")) Then wJ2201(10) = CStr(rs2("t1_J2221"))
 
                     End If
+                    rs2.Dispose()
+                    rs2 = Nothing
 
                     ' wWORK01 to wWORK11 go to slots 77 to 87 in this order.
                     Dim wWORK01 As String = wJ2201(0)   '(J2201)
@@ -252,9 +254,9 @@ Partial Public Class FPDCLASSjH30
                     ' This is the run date in yyMMdd, so the same data written on another day
                     ' differs in this field.
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")
-                    ' DIV is looked up in 保険者マスタ by HCD alone and written with at least one digit.
+                    ' DIV is looked up in 保険者マスタ by HCD and TCD and written with at least one digit.
                     ' Val gives 0 when the result has no leading number.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & SqlNumberDJOY060015(CStr(rs1("tb1_HCD"))))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & SqlNumberDJOY060015(CStr(rs1("tb1_HCD"))) & " AND TCD=" & SqlNumberDJOY060015(CStr(rs1("tb1_TCD"))))).ToString("0")
 
                     ' Slot 6 is a fixed filler of 84 spaces.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
@@ -520,6 +522,9 @@ Partial Public Class FPDCLASSjH30
             ' InnerException. The Finally still disposes rs1 on this path.
             Throw New Exception("DJOY060015 " & ex.Message, ex)
         Finally
+            If rs2 IsNot Nothing Then
+                rs2.Dispose()
+            End If
             If rs1 IsNot Nothing Then
                 rs1.Dispose()
             End If
