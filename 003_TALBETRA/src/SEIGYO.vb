@@ -316,7 +316,7 @@ Partial Public Class 実行中
             End If
 
             cm2.TaskWrite("M, 430,2300", pFile)
-            If FD.ワーク有("JIS0721A07", "FILENAME", "ファイル名", "") Then
+            If FD.ワーク有("JIS0711A07", "FILENAME", "ファイル名", "") Then
                 If Not FD.DJIALL13(gPATH + "\" + "JIS0711A07") Then
                     返り値 = False
                 End If
@@ -347,7 +347,7 @@ Partial Public Class 実行中
             End If
 
             cm2.TaskWrite("M, 440,2300", pFile)
-            If FD.ワーク有("JIS0721A08", "FILENAME", "ファイル名", "") Then
+            If FD.ワーク有("JIS0711A08", "FILENAME", "ファイル名", "") Then
                 If Not FD.DJIALL13(gPATH + "\" + "JIS0711A08") Then
                     返り値 = False
                 End If
@@ -378,7 +378,7 @@ Partial Public Class 実行中
             End If
 
             cm2.TaskWrite("M, 450,2300", pFile)
-            If FD.ワーク有("JIS0721A09", "FILENAME", "ファイル名", "") Then
+            If FD.ワーク有("JIS0711A09", "FILENAME", "ファイル名", "") Then
                 If Not FD.DJIALL13(gPATH + "\" + "JIS0711A09") Then
                     返り値 = False
                 End If
@@ -409,7 +409,7 @@ Partial Public Class 実行中
             End If
 
             cm2.TaskWrite("M, 460,2300", pFile)
-            If FD.ワーク有("JIS0721A10", "FILENAME", "ファイル名", "") Then
+            If FD.ワーク有("JIS0711A10", "FILENAME", "ファイル名", "") Then
                 If Not FD.DJIALL13(gPATH + "\" + "JIS0711A10") Then
                     返り値 = False
                 End If
@@ -749,7 +749,7 @@ Partial Public Class 実行中
             End If
 
             cm2.TaskWrite("M, 655,2300", pFile)
-            If FD.ワーク有("JIS0722A07", "FILENAME", "ファイル名", "") Then
+            If FD.ワーク有("JIS0721A07", "FILENAME", "ファイル名", "") Then
                 If Not FD.DJIALL13(gPATH + "\" + "JIS0721A07") Then
                     返り値 = False
                 End If
@@ -797,7 +797,7 @@ Partial Public Class 実行中
             End If
 
             cm2.TaskWrite("M, 670,2300", pFile)
-            If FD.ワーク有("JIS0722A08", "FILENAME", "ファイル名", "") Then
+            If FD.ワーク有("JIS0721A08", "FILENAME", "ファイル名", "") Then
                 If Not FD.DJIALL13(gPATH + "\" + "JIS0721A08") Then
                     返り値 = False
                 End If
@@ -845,7 +845,7 @@ Partial Public Class 実行中
             End If
 
             cm2.TaskWrite("M, 685,2300", pFile)
-            If FD.ワーク有("JIS0722A09", "FILENAME", "ファイル名", "") Then
+            If FD.ワーク有("JIS0721A09", "FILENAME", "ファイル名", "") Then
                 If Not FD.DJIALL13(gPATH + "\" + "JIS0721A09") Then
                     返り値 = False
                 End If
@@ -893,7 +893,7 @@ Partial Public Class 実行中
             End If
 
             cm2.TaskWrite("M, 700,2300", pFile)
-            If FD.ワーク有("JIS0722A10", "FILENAME", "ファイル名", "") Then
+            If FD.ワーク有("JIS0721A10", "FILENAME", "ファイル名", "") Then
                 If Not FD.DJIALL13(gPATH + "\" + "JIS0721A10") Then
                     返り値 = False
                 End If
