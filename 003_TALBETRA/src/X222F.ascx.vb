@@ -104,6 +104,9 @@ Partial Public Class FPDCLASSjH30
                     ' t3.DIV=03+19 is DIV 22, category (3). The outer row's DIV 19 is not among
                     ' them.
                     strExecSql = strExecSql & " AND t1.DIV=01+19 AND t2.DIV=02+19 AND t3.DIV=03+19 AND t4.DIV=04+19 AND t5.DIV=05+19 AND t6.DIV=06+19"
+                    If ReadData2 IsNot Nothing Then
+                        ReadData2.Dispose()
+                    End If
                     ReadData2 = dbj.ExecuteSql2(strExecSql)     ' ExecuteSQLの実行
 
                     ' The array has 55 slots, 0 to 54. Only 0 to 53 are filled, nine per category.
@@ -112,7 +115,7 @@ Partial Public Class FPDCLASSjH30
                     ' Without a row, or for a column that is DB null, the slot stays Nothing. The
                     ' numeric formatting below then throws, and the whole call fails through the
                     ' Catch.
-                    If ReadData2.HasRows Then
+                    If ReadData2.Read() Then
                         ' Slot = (category - 1) * 9 + column position, in the order J0001, J0011,
                         ' J0012, J0013, J0014, J0015, J0017, J0018, J0019. For example t3_J0011
                         ' goes to 2 * 9 + 1 = 19.
@@ -385,7 +388,7 @@ Partial Public Class FPDCLASSjH30
                     'データ作成年月日
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")
                     '報告区分コード
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & ToSqlInteger(ReadData("tb1_HCD")))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & ToSqlInteger(ReadData("tb1_HCD")) & " and TCD=" & ToSqlInteger(ReadData("tb1_TCD")))).ToString("0")
                     '予備
                     JISYFDW(6, OUTCNT) = New String(CChar(" "), 84)
 
@@ -542,8 +545,11 @@ Partial Public Class FPDCLASSjH30
             '     終了処理
             '----------------------------------------------------------------
             If ReadData IsNot Nothing Then
-                ' Only the outer reader is disposed here.
+                ' The outer reader and the last inner reader are disposed here.
                 ReadData.Dispose() '       データリーダーのクローズ
+            End If
+            If ReadData2 IsNot Nothing Then
+                ReadData2.Dispose()
             End If
         End Try
 
