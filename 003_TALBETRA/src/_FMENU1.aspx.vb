@@ -83,6 +83,8 @@ Partial Public Class JFDMENU1
                 End If
 
             Catch ex As Exception
+                MSG_STR.Value = ex.Message
+                MSG_KBN.Value = "1"
             End Try
 
         End If
@@ -364,8 +366,12 @@ Partial Public Class JFDMENU1
             Dim objExec As Process
             Dim nResult As Long
             objExec = Process.Start((HttpContext.Current.Server.MapPath("./") + "/bin/LHA32.EXE"), strLhaParam1 & " " & strLhaParam2 & " " & strLhaParam3 & " " & strLhaParam4)
-            objExec.WaitForExit()
-            nResult = objExec.ExitCode()
+            Try
+                objExec.WaitForExit()
+                nResult = objExec.ExitCode()
+            Finally
+                objExec.Dispose()
+            End Try
             If nResult <> 0 Then
                 ' (lha コマンドを実行した際のエラーコードを呼び出し元へ)
                 MSG_STR.Value = "ファイルの圧縮に失敗しました。ERR:" & ErrorMessage_Unlha32(nResult)
