@@ -26,6 +26,7 @@ Partial Public Class 実行中
     Dim cnt As Integer = 0
     Dim ZeroErrorYoshiki As New List(Of ErrorYoshikiInfo)
     Private ky As New cls共有
+    Private gFMENU1R As cls共有.tag_FMENU1R
 
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 
@@ -94,6 +95,7 @@ Partial Public Class 実行中
                 Me.lbMess2.Text = "処理状況：   1 / 2300"
             End If
 
+            gFMENU1R = CType(Session("事FMENU1R"), cls共有.tag_FMENU1R)
             Task.Run(Sub() Task_Run(pPara))
         End If
 
@@ -234,8 +236,8 @@ Partial Public Class 実行中
 
         ' For example, a year date of 2019/04/01 gives wNendo "2019/04/01" and wNendo2 "19".
         ' Prefecture 7 becomes "07".
-        Dim wNendo As String = Date.Parse(CStr(gﾈﾝﾄﾞ)).ToString("yyyy/MM/dd")
-        Dim wNendo2 As String = Date.Parse(CStr(gﾈﾝﾄﾞ)).ToString("yy")
+        Dim wNendo As String = ""
+        Dim wNendo2 As String = ""
         Dim wTCD As String = Val(CStr(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ)).ToString("00")
         Dim wHCD As String = Val(CStr(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ)).ToString("000")
         Dim wPath As String = ""
@@ -270,17 +272,20 @@ Partial Public Class 実行中
         Dim pSECFILEPATH As String = pPara(6)
 
         読込処理 = False
-        CTlT.Open(pFILEPATH)
-        FlOPEN = True
-        CTlT.dbj.BeginTransaction()
-        TRANOPEN = True
 
         Try
+            wNendo = Date.Parse(CStr(gﾈﾝﾄﾞ)).ToString("yyyy/MM/dd")
+            wNendo2 = Date.Parse(CStr(gﾈﾝﾄﾞ)).ToString("yy")
+            CTlT.Open(pFILEPATH)
+            FlOPEN = True
+            CTlT.dbj.BeginTransaction()
+            TRANOPEN = True
+
             ' This first progress line matches the text the page shows before the job starts.
             cm2.TaskWrite("M,   1,2300", pSECFILEPATH)
 
             Dim CTLY As cls共有 = ky
-            CTLY.FMENU1R = CType(Session("事FMENU1R"), cls共有.tag_FMENU1R)
+            CTLY.FMENU1R = gFMENU1R
 
 
             wPath = CTLY.FMENU1R.pPath
@@ -447,27 +452,31 @@ Partial Public Class 実行中
             wsql = wsql & "SELECT * FROM 保険者マスタ"
             wsql = wsql & " ORDER BY HCD"
             rs = CTlT.dbj.ExecuteSql2(wsql)
+            Dim dtHKN As New System.Data.DataTable
+            dtHKN.Load(rs)
+            rs.Close()
+            Dim rd As System.Data.DataTableReader = dtHKN.CreateDataReader()
 
             'データ件数を取得
-            If rs.HasRows Then
-                Do While rs.Read
+            If rd.HasRows Then
+                Do While rd.Read
                     If pUPDOWN = "1" Then
-                        If CTlT.ワーク有(Val(rs("HCD")).ToString("000"), "JISYFDW2", "HCD", "TCD=" & Val(rs("TCD")).ToString("00") & " AND 様式='Y07011'") Then
+                        If CTlT.ワーク有(Val(rd("HCD")).ToString("000"), "JISYFDW2", "HCD", "TCD=" & Val(rd("TCD")).ToString("00") & " AND 様式='Y07011'") Then
                             wsql = ""
                             wsql = wsql & "UPDATE 保険者マスタ"
                             wsql = wsql & "  SET SEL=1"
-                            wsql = wsql & " WHERE TCD=" & rs("TCD")
-                            wsql = wsql & "   AND HCD=" & rs("HCD")
+                            wsql = wsql & " WHERE TCD=" & rd("TCD")
+                            wsql = wsql & "   AND HCD=" & rd("HCD")
 
                             CTlT.dbj.ExecuteSql5(wsql)
                         End If
                     Else
-                        If CTlT.ワーク有(Val(rs("HCD")).ToString("000"), "JISY01W1", "HCD", "TCD=" & Val(rs("TCD")).ToString("00")) Then
+                        If CTlT.ワーク有(Val(rd("HCD")).ToString("000"), "JISY01W1", "HCD", "TCD=" & Val(rd("TCD")).ToString("00")) Then
                             wsql = ""
                             wsql = wsql & "UPDATE 保険者マスタ"
                             wsql = wsql & "  SET SEL=1"
-                            wsql = wsql & " WHERE TCD=" & rs("TCD")
-                            wsql = wsql & "   AND HCD=" & rs("HCD")
+                            wsql = wsql & " WHERE TCD=" & rd("TCD")
+                            wsql = wsql & "   AND HCD=" & rd("HCD")
 
                             CTlT.dbj.ExecuteSql5(wsql)
                         End If
@@ -540,7 +549,10 @@ Partial Public Class 実行中
             End If
 
         Catch ex As Exception
-            cm.Log_Put2(CTlT.dbj, guserid, wNendo, wNendo, pTCD, "実績報告", "データ入力処理（失敗）", "")
+            ' With no open connection the log row is skipped, so the result line still reports the failure.
+            If FlOPEN = True Then
+                cm.Log_Put2(CTlT.dbj, guserid, wNendo, wNendo, pTCD, "実績報告", "データ入力処理（失敗）", "")
+            End If
             If TRANOPEN = True Then
                 TRANOPEN = False
                 CTlT.dbj.RollbackTransaction()
