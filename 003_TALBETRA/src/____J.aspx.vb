@@ -36,6 +36,7 @@ Public Class 附表設定J
     ' 複数使用帳票 新型コロナウィルス特例
     Dim gchkkey As String
     Dim gupdchk(8) As String
+    Dim gupderr As Boolean = False
 
     ' 前期高齢者交付金
     Dim mae As New ClsMaej
@@ -573,7 +574,7 @@ Public Class 附表設定J
                     ' example, "010205" selects 0102 and 05.
                     If OdRd.Item("DIV") >= 1 And OdRd.Item("DIV") <= 15 Then
 
-                        If OdRd.Item("J0001") = "" Or IsDBNull(OdRd.Item("J0001")) Then
+                        If IsDBNull(OdRd.Item("J0001")) OrElse OdRd.Item("J0001") = "" Then
                             CType(Me.Page.FindControl("事業名CD1_" & Format(OdRd.Item("DIV"), "00")), TextBox).Text = ""
                             CType(Me.Page.FindControl("事業名1_" & Format(OdRd.Item("DIV"), "00")), DropDownList).SelectedValue = "0000"
                             CType(Me.Page.FindControl("調整率CD1_" & Format(OdRd.Item("DIV"), "00")), TextBox).Text = ""
@@ -601,7 +602,7 @@ Public Class 附表設定J
                     ' Column 2 is stored after column 1. The row index is DIV − 15.
                     If OdRd.Item("DIV") >= 16 And OdRd.Item("DIV") <= 30 Then
 
-                        If OdRd.Item("J0001") = "" Or IsDBNull(OdRd.Item("J0001")) Then
+                        If IsDBNull(OdRd.Item("J0001")) OrElse OdRd.Item("J0001") = "" Then
                             CType(Me.Page.FindControl("事業名CD2_" & Format(OdRd.Item("DIV") - 15, "00")), TextBox).Text = ""
                             CType(Me.Page.FindControl("事業名2_" & Format(OdRd.Item("DIV") - 15, "00")), DropDownList).SelectedValue = "0000"
                             CType(Me.Page.FindControl("調整率CD2_" & Format(OdRd.Item("DIV") - 15, "00")), TextBox).Text = ""
@@ -675,7 +676,7 @@ Public Class 附表設定J
                     ' 2-character rate code.
                     If OdRd.Item("DIV") >= 1 And OdRd.Item("DIV") <= 9 Then
 
-                        If OdRd.Item("J0001") = "" Or IsDBNull(OdRd.Item("J0001")) Then
+                        If IsDBNull(OdRd.Item("J0001")) OrElse OdRd.Item("J0001") = "" Then
                             CType(Me.Page.FindControl("事業名CD1_" & Format(OdRd.Item("DIV"), "00")), TextBox).Text = ""
                             CType(Me.Page.FindControl("事業名1_" & Format(OdRd.Item("DIV"), "00")), DropDownList).SelectedValue = "0000"
                             CType(Me.Page.FindControl("調整率CD1_" & Format(OdRd.Item("DIV"), "00")), TextBox).Text = ""
@@ -700,7 +701,7 @@ Public Class 附表設定J
                     ' Column 2 rows are DIV − 9.
                     If OdRd.Item("DIV") >= 10 And OdRd.Item("DIV") <= 18 Then
 
-                        If OdRd.Item("J0001") = "" Or IsDBNull(OdRd.Item("J0001")) Then
+                        If IsDBNull(OdRd.Item("J0001")) OrElse OdRd.Item("J0001") = "" Then
                             CType(Me.Page.FindControl("事業名CD2_" & Format(OdRd.Item("DIV") - 9, "00")), TextBox).Text = ""
                             CType(Me.Page.FindControl("事業名2_" & Format(OdRd.Item("DIV") - 9, "00")), DropDownList).SelectedValue = "0000"
                             CType(Me.Page.FindControl("調整率CD2_" & Format(OdRd.Item("DIV") - 9, "00")), TextBox).Text = ""
@@ -877,6 +878,7 @@ Public Class 附表設定J
 
         Catch ex As Exception
             JMsgBox("Jigyo_Upd15", ex.Message)
+            gupderr = True
 
         Finally
             Db1.Dispose()
@@ -1012,6 +1014,7 @@ Public Class 附表設定J
 
         Catch ex As Exception
             JMsgBox("Jigyo_Upd09", ex.Message)
+            gupderr = True
 
         Finally
             Db1.Dispose()
@@ -1026,7 +1029,6 @@ Public Class 附表設定J
     ''' its table pair, and the first table of each pair is the one Jigyo_Set15/09 read.
     ''' </summary>
     Protected Sub 実行_Click(sender As Object, e As EventArgs) Handles 実行.Click
-        終了.OnClientClick = String.Empty
         Select Case 様式名.SelectedItem.Value
             Case "070101"
                 Call Jigyo_Upd15("JISY08F121", "JISY08F122")
@@ -1049,9 +1051,12 @@ Public Class 附表設定J
 
         ' gikbn1 = 1 and the form's index are stored so the redirected page reselects the form and
         ' reloads the saved values.
-        pm.gikbn1 = 1 : pm.gikbn2 = 様式名.SelectedIndex
-        Session("Param") = pm
-        Response.Redirect("附表設定J.aspx")
+        If Not gupderr Then
+            終了.OnClientClick = String.Empty
+            pm.gikbn1 = 1 : pm.gikbn2 = 様式名.SelectedIndex
+            Session("Param") = pm
+            Response.Redirect("附表設定J.aspx")
+        End If
 
     End Sub
 
