@@ -166,13 +166,13 @@ Partial Public Class ClsKousin
                     ' The work DIV picks the target column suffix as two digits. For example, DIV
                     ' = 3 writes J300103, J300203 and so on. The select lists suffixes 01 to 07
                     ' only.
-                    sqlu += ",J3001" & DIV.ToString("d2") & "='" & dr("tb2_J0001") & "'"
-                    sqlu += ",J3002" & DIV.ToString("d2") & "='" & dr("tb2_J0002") & "'"
-                    sqlu += ",J3003" & DIV.ToString("d2") & "='" & dr("tb2_J0003") & "'"
-                    sqlu += ",J3004" & DIV.ToString("d2") & "='" & dr("tb2_J0004") & "'"
+                    sqlu += ",J3001" & DIV.ToString("d2") & "='" & dr("tb2_J0001").ToString().Replace("'", "''") & "'"
+                    sqlu += ",J3002" & DIV.ToString("d2") & "='" & dr("tb2_J0002").ToString().Replace("'", "''") & "'"
+                    sqlu += ",J3003" & DIV.ToString("d2") & "='" & dr("tb2_J0003").ToString().Replace("'", "''") & "'"
+                    sqlu += ",J3004" & DIV.ToString("d2") & "='" & dr("tb2_J0004").ToString().Replace("'", "''") & "'"
                     ' J0001 to J0040 are written as quoted text, while the three decimals that
                     ' follow are written unquoted.
-                    sqlu += ",J3040" & DIV.ToString("d2") & "='" & dr("tb2_J0040") & "'"
+                    sqlu += ",J3040" & DIV.ToString("d2") & "='" & dr("tb2_J0040").ToString().Replace("'", "''") & "'"
                     sqlu += ",J3041" & DIV.ToString("d2") & "=" & J3041
                     sqlu += ",J3044" & DIV.ToString("d2") & "=" & J3044
                     sqlu += ",J3045" & DIV.ToString("d2") & "=" & J3045
