@@ -97,7 +97,7 @@ Partial Public Class ClsPrintJ
         Dim writer As iTextSharp.text.pdf.PdfCopy = Nothing
         ' The name is "Pdfg", then the insurer number in three digits, then a 17-digit timestamp
         ' down to milliseconds. For example, insurer 5 gives "Pdfg005" followed by the digits.
-        Dim GenFileName As String = "Pdfg" & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("d3") & System.DateTime.Now().ToString("yyyyMMddhhmmssfff") & ".pdf"
+        Dim GenFileName As String = "Pdfg" & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("d3") & System.DateTime.Now().ToString("yyyyMMddHHmmssfff") & ".pdf"
 
         Try
             For i As Integer = 0 To pPdf.Count - 1 Step 1
@@ -135,10 +135,10 @@ Partial Public Class ClsPrintJ
                 ' Form fields are copied only from inputs that have them.
                 If Not IsNothing(reader.AcroForm) Then
                     writer.CopyAcroForm(reader)
-
-                    reader.Close()
-                    reader = Nothing
                 End If
+
+                reader.Close()
+                reader = Nothing
 
                 ' 出力後ファイル消去
                 System.IO.File.Delete(pPdf(i))
@@ -209,13 +209,11 @@ Partial Public Class ClsPrintJ
 
                 ' The "Pdf" prefix marks single-report output, while merged files start with
                 ' "Pdfg".
-                Dim GenFileName As String = "Pdf" & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("d3") & System.DateTime.Now().ToString("yyyyMMddhhmmssfff") & ".pdf"
+                Dim GenFileName As String = "Pdf" & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("d3") & System.DateTime.Now().ToString("yyyyMMddHHmmssfff") & ".pdf"
 
-                Dim oWrite As System.IO.FileStream
-                oWrite = New System.IO.FileStream(PdfPath & "/" & GenFileName, System.IO.FileMode.Create)
-                oWrite.Write(data, 0, data.Length)
-                oWrite.Close()
-                oWrite.Dispose()
+                Using oWrite As System.IO.FileStream = New System.IO.FileStream(PdfPath & "/" & GenFileName, System.IO.FileMode.Create)
+                    oWrite.Write(data, 0, data.Length)
+                End Using
 
                 gPdfFile = PdfPath & "/" & GenFileName
                 gPdfFileUrl = PdfUrl & "/" & GenFileName
