@@ -27,10 +27,10 @@ Public Class cls共有
         Public Sub Initialize()
             Me.SEL = 0
             Me.NENDO = ""
-            ' TCD and HCD are strings, so assigning 0 stores "0" rather than "" like the other
+            ' TCD and HCD are strings, so they are cleared to "" like the other
             ' text fields.
-            Me.TCD = 0
-            Me.HCD = 0
+            Me.TCD = ""
+            Me.HCD = ""
             Me.HNM = ""
             Me.FULL_PATH = ""
             Me.FILE_NAME = ""
