@@ -278,8 +278,8 @@ Public Class JSUMM
             Conect = False
             Work_cnt += 1
             cm2.TaskWrite("M," & Work_cnt.ToString & "," & Max_cnt.ToString, pPara(3))
-            ' Prs_JSK集 catches its own errors, so a failure there still leads to the success line
-            ' below.
+            ' An error in Prs_JSK集 is passed up to the Catch below, so the success line is not
+            ' written.
             Prs_JSK集(pPara, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾈﾝﾄﾞ)
             Dim Rtn As String = "0,県集計処理,"
             '  JMENU3.aspx  追加
@@ -1263,10 +1263,8 @@ Public Class JSUMM
                 End While
             End If
         Catch ex As Exception
-            ' The error is caught here and shown as a script alert, so it is not passed back to
-            ' Sum01 or Sum02.
-            JMsgBox2("Prs_JSK集", ex.Message)
-            Exit Sub
+            ' The error is passed back to Sum01 or Sum02, which write it to the result file.
+            Throw New Exception("Prs_JSK集 " & ex.Message, ex)
         Finally
             If Not rDr Is Nothing Then rDr.Dispose()
             odbcDB.Disconnect()
