@@ -286,8 +286,9 @@ Partial Public Class ClsSumm
             ' exception. Updates already executed for earlier entries are not undone here.
             Throw New Exception("JB4集3 " & ex.Message, ex)
         Finally
-            ' The outer reader is released whether the loop finished or failed.
+            ' Both readers are released whether the loop finished or failed.
             If od1 IsNot Nothing Then od1.Dispose()
+            If od2 IsNot Nothing Then od2.Dispose()
         End Try
 
         Return RR
