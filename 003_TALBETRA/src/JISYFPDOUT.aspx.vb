@@ -376,7 +376,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(2, OUTCNT) = Val(dbReader("tb1_HCD")).ToString("000") '保険者番号 
                     JISYFDW(3, OUTCNT) = "03" '帳票番号 
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd") '作成日 
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader("tb1_HCD"))).ToString("0") 'NC DIV 
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader("tb1_HCD") & " and TCD=" & dbReader("tb1_TCD"))).ToString("0") 'NC DIV 
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
 
                     JISYFDW(47, OUTCNT) = If(LenB(dbReader("tb1_J0001")) < 10, dbReader("tb1_J0001") & New String(" ", 10 - LenB(dbReader("tb1_J0001"))), dbReader("tb1_J0001")) '報告保険者 

@@ -252,7 +252,7 @@ Partial Class FPDCLASSjH30
                     JISYFDW(02, OUTCNT) = Val(rs.Item("tb1_HCD")).ToString("000")                        'Ｃ．保険者コード（3N）
                     JISYFDW(03, OUTCNT) = "03"                                                          'Ｄ．レコード種別　""=レコード種別"03"をセット
                     JISYFDW(04, OUTCNT) = Date.Today.ToString("yyMMdd")                                 'Ｅ．作成年月日（H6）
-                    JISYFDW(05, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs.Item("tb1_HCD"))).ToString("0")                         'Ｆ区分コード(1Ｎ） 最新情報から取得
+                    JISYFDW(05, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs.Item("tb1_HCD") & " and TCD=" & rs.Item("tb1_TCD"))).ToString("0")                         'Ｆ区分コード(1Ｎ） 最新情報から取得
 
                     JISYFDW(06, OUTCNT) = New String(" "c, 84)                                        'ＤＫ．スペース
                     JISYFDW(47, OUTCNT) = If(LenB(rs.Item("tb1_J0001")) < 10, rs.Item("tb1_J0001") & New String(" "c, 10 - LenB(rs.Item("tb1_J0001"))), rs.Item("tb1_J0001"))      'Ｈ．サービス種類別受給者数の総数（10N）
