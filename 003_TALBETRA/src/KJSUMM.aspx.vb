@@ -68,9 +68,8 @@ Public Class JSUMM
 
             Dim xxpath As String = System.Configuration.ConfigurationManager.AppSettings("WorkPath")
             Dim gResultFile As String
-            ' The file name is the user id plus a timestamp down to milliseconds. "hh" is the
-            ' 12-hour clock, so the name does not tell morning from afternoon.
-            gResultFile = xxpath & "\" & guserid & DateTime.Now.ToString("yyyyMMddhhmmssfff") & ".tmp"
+            ' The file name is the user id plus a timestamp down to milliseconds.
+            gResultFile = xxpath & "\" & guserid & DateTime.Now.ToString("yyyyMMddHHmmssfff") & ".tmp"
             ' Each tick runs on a new page instance, so the path has to live in the page's view
             ' state to be found again on the next poll.
             ViewState("ResultFile") = gResultFile
