@@ -54,6 +54,27 @@ Public Class ClassRuleTests
         Assert.Equal(400D, CDec(TestDb.Value("SELECT J0041SORT FROM JISY07WK WHERE TCD = 36 AND HCD = 301")))
     End Sub
 
+    ''' <summary>ClsKousin.J06031更33（保健指導）：ワーク JISY07WK の引用符を含む事業名（J0040）も SQL を壊さず JISY07032 に写る。県 60 の保険者 601</summary>
+    <Fact>
+    Public Sub 保健指導_引用符を含む事業名を写す()
+        TestDb.Exec("DELETE FROM JISY07WK WHERE TCD = 60")
+        TestDb.Exec("DELETE FROM JISY07032 WHERE TCD = 60")
+        TestDb.Exec("INSERT INTO JISY07032 (NENDO, TCD, HCD, DIV) VALUES ('2024/04/01', 60, 601, 0)")
+        TestDb.Exec("INSERT INTO JISY07WK (NENDO, TCD, HCD, DIV, J0001, J0040, J0041, J0044, J0045) VALUES ('2024/04/01', 60, 601, 1, '01', ?, 5, 6, 7)", "O'Brien")
+        Dim kou As New TALBETRA.ClsKousin
+        kou.Open()
+        Try
+            kou.gﾈﾝﾄﾞ = 年度
+            kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = 60
+            kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = 601
+            kou.J06031更33(0)
+        Finally
+            kou.Close()
+        End Try
+        Assert.Equal("O'Brien", TestDb.Value("SELECT J304001 FROM JISY07032 WHERE TCD = 60 AND HCD = 601"))
+        Assert.Equal(5D, CDec(TestDb.Value("SELECT J304101 FROM JISY07032 WHERE TCD = 60 AND HCD = 601")))
+    End Sub
+
     ''' <summary>ClsSumm.J09001公集1（JSUMM）：報告マスタ.J_ADD = 1 の二つの保険者の様式９を県計（HCD 999）に足す</summary>
     <Fact>
     Public Sub 県計_二つの保険者を足す()
