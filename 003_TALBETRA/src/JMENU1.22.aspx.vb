@@ -55,8 +55,6 @@ Partial Public Class JMENU1
             End If
 
 
-            Call drs.Dispose()
-
             県報告状態 = True
 
             ' Only this path returns True. Any error shows a message and returns False.
@@ -67,6 +65,8 @@ Partial Public Class JMENU1
             Call JMsgBox("県報告状態 ", ex.Message)
 
         Finally
+
+            If drs IsNot Nothing Then drs.Dispose()
 
             ' Disconnects only after Connect succeeded.
             If cnflg = True Then
