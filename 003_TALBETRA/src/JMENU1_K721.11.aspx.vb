@@ -313,8 +313,8 @@ Partial Public Class JMENU1_K721
     End Sub
 
     ''' <summary>
-    ''' Returns 1 when the insurer of guserid has a lock date on or after gﾈﾝﾄﾞ, otherwise 0, and
-    ''' stores the same value in pm.gLock.
+    ''' Returns 1 when the insurer of guserid has a lock date on or after gﾈﾝﾄﾞ or the lock table
+    ''' cannot be read, otherwise 0, and stores the same value in pm.gLock.
     ''' </summary>
     Protected Function SysLock_Get() As Integer
         Dim DBCls As OdbcDbIf = New OdbcDbIf   ' OdbcDbIf.vb
@@ -323,7 +323,7 @@ Partial Public Class JMENU1_K721
         Dim dbSql As String = ""
         Dim Ret As String = ""
         SysLock_Get = 0
-        ' The lock is cleared first, so every path leaves 0 unless a lock is found.
+        ' The lock is cleared first, so every path leaves 0 unless a lock is found or the read fails.
         pm.gLock = 0
 
         Try
@@ -368,10 +368,12 @@ Partial Public Class JMENU1_K721
                 SysLock_Get = 0
                 pm.gLock = 0
             End If
-            ' The session is updated only when the query succeeds. After an exception,
-            ' Session("Param") keeps its previous value.
             Session("Param") = pm
         Catch ex As Exception
+            Call JMsgBox("SysLock_Get ", ex.Message)
+            SysLock_Get = 1
+            pm.gLock = 1
+            Session("Param") = pm
         Finally
 
             If DR IsNot Nothing Then DR.Dispose()
