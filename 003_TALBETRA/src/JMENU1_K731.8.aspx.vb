@@ -88,6 +88,7 @@ Partial Public Class JMENU1_K731
             CSV.Value = hFILE
             様式名称.Value = hFNM
             処理.Value = "出力処理"
+            CSVFILE_NAME_SET = True
 
         Catch ex As Exception
             MSG_STR.Value = ex.Message
@@ -113,7 +114,7 @@ Partial Public Class JMENU1_K731
                 DWNAME.Value = ""
                 DWPATH.Value = ""
 
-                If Not IsInFolder(System.Configuration.ConfigurationManager.AppSettings("WorkPath"), hDLPATH) Then
+                If Not IsInFolder(System.Configuration.ConfigurationManager.AppSettings("WorkPath"), hDLPATH) OrElse Not String.Equals(hDLPATH, CType(Session.Item("JMENU1_K731_DWPATH"), String)) Then
                     Return
                 End If
 
@@ -132,7 +133,10 @@ Partial Public Class JMENU1_K731
                 End With
 
             Catch ex As Exception
-
+                HttpContext.Current.Response.ClearHeaders()
+                HttpContext.Current.Response.ContentEncoding = System.Text.Encoding.UTF8
+                MSG_STR.Value = ex.Message
+                MSG_KBN.Value = "1"
             End Try
 
         End If
@@ -232,6 +236,7 @@ Partial Public Class JMENU1_K731
             Else
                 DWNAME.Value = CSV.Value
                 DWPATH.Value = hWorkPath & "\" & hFOLDER & "\" & CSV.Value
+                Session.Item("JMENU1_K731_DWPATH") = DWPATH.Value
                 処理.Value = "ダウンロード"
                 cm.Log_Put(userid.Value, hNendo, hNendo, HNM.Text, "実績報告", "ＣＳＶ出力処理　" & 様式名 & "（正常終了）", "")
                 CSV出力処理 = True
@@ -416,6 +421,10 @@ Partial Public Class JMENU1_K731
             Session("Param") = pm
 
         Catch ex As Exception
+            SysLock_Get = 1
+            pm.gLock = 1
+            Session("Param") = pm
+            JMsgBox("SysLock_Get ", ex.Message)
         Finally
             If dr IsNot Nothing Then dr.Dispose()
             cn.Dispose()
