@@ -99,6 +99,7 @@ Partial Public Class JMENU1_K732
             CSV.Value = 様式
             Me.様式名称.Value = 様式名称
             処理.Value = "出力処理"
+            CSVFILE_NAME_SET = True
 
         Catch ex As Exception
             MSG_STR.Value = ex.Message
@@ -132,6 +133,10 @@ Partial Public Class JMENU1_K732
                     End With
                 End If
             Catch ex As Exception
+                System.Web.HttpContext.Current.Response.ClearHeaders()
+                System.Web.HttpContext.Current.Response.ContentEncoding = System.Text.Encoding.UTF8
+                MSG_STR.Value = ex.Message
+                MSG_KBN.Value = "1"
             End Try
         End If
 
@@ -183,6 +188,7 @@ Partial Public Class JMENU1_K732
             Directory.CreateDirectory(CSVDir & "\" & CSVFile)
 
             fs.JISCNT = 0
+            CSV.Value = Path.GetFileName(CSV.Value)
 
             Select Case 様式.Value
                 Case "JY070321F1"
@@ -313,6 +319,9 @@ Partial Public Class JMENU1_K732
         Catch ex As Exception
             JMsgBox("県報告状態 ", ex.Message)
         Finally
+            If objRsKokuho IsNot Nothing Then
+                objRsKokuho.Dispose()
+            End If
             If Connected = True Then
                 dbKokuho.Disconnect()
                 dbKokuho.Dispose()
@@ -433,7 +442,10 @@ Partial Public Class JMENU1_K732
             Session("Param") = pm
 
         Catch ex As Exception
-
+            SysLock_Get = 1
+            pm.gLock = 1
+            Session("Param") = pm
+            JMsgBox("SysLock_Get ", ex.Message)
         Finally
             If rs IsNot Nothing Then rs.Dispose()
             dbj.Dispose()
