@@ -122,6 +122,7 @@ Partial Public Class JMENU1_K741
             CSV.Value = wkﾌｧｲﾙ名
             様式名称.Value = wk様式名称
             処理.Value = "出力処理"
+            CSVFILE_NAME_SET = True
         Catch ex As Exception
             MSG_STR.Value = ex.Message
             MSG_KBN.Value = "1"
@@ -164,7 +165,10 @@ Partial Public Class JMENU1_K741
                 ' Set after Flush so the page markup is not appended to the downloaded file.
                 res.SuppressContent = True
             Catch ex As Exception
-
+                System.Web.HttpContext.Current.Response.ClearHeaders()
+                System.Web.HttpContext.Current.Response.ContentEncoding = System.Text.Encoding.UTF8
+                MSG_STR.Value = ex.Message
+                MSG_KBN.Value = "1"
             End Try
         End If
 
@@ -522,7 +526,10 @@ Partial Public Class JMENU1_K741
             Session("Param") = pm
 
         Catch ex As Exception
-
+            SysLock_Get = 1
+            pm.gLock = 1
+            Session("Param") = pm
+            JMsgBox("SysLock_Get ", ex.Message)
         Finally
 
             If odr IsNot Nothing Then odr.Dispose()
