@@ -194,6 +194,7 @@ Partial Public Class JMENU1
                 pt.J07024FS8()
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－２（４）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -300,6 +301,7 @@ Partial Public Class JMENU1
                 pt.J07025FS8()
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－２（５）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -407,6 +409,7 @@ Partial Public Class JMENU1
                 pt.J07026FS8()
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－２（６）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -519,6 +522,7 @@ Partial Public Class JMENU1
                 pt.J07031FS8()
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－３（１）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try

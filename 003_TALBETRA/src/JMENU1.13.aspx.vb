@@ -348,6 +348,7 @@ Partial Public Class JMENU1
                 pt.J07033FS8()
             Catch ex As Exception
                 Call JMsgBox("準備処理　様式７－３（３）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -476,6 +477,7 @@ Partial Public Class JMENU1
                 pt.J07034FS8()
             Catch ex As Exception
                 Call JMsgBox("準備処理　様式７－３（４）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -601,6 +603,7 @@ Partial Public Class JMENU1
                 pt.J07035FS8()
             Catch ex As Exception
                 Call JMsgBox("準備処理　様式７－３（５）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try

@@ -53,6 +53,7 @@ Partial Public Class JMENU1_K721
                 pt.J070211FS8("7219")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－２（１－９）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -115,6 +116,7 @@ Partial Public Class JMENU1_K721
                 pt.J070211FS8("7219Z")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－２（１－９）附表続紙", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -215,6 +217,7 @@ Partial Public Class JMENU1_K721
                 pt.J070211FS8("721A")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－２（１－１０）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -277,6 +280,7 @@ Partial Public Class JMENU1_K721
                 pt.J070211FS8("721AZ")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－２（１－１０）附表続紙", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try

@@ -727,7 +727,7 @@ Partial Public Class JMENU1_K731
             pt.gdiv = gdiv
 
             ' A failure in any step shows a message box and skips the remaining steps. pt is still
-            ' closed, and the print or CSV step below still runs.
+            ' closed, and the print or CSV step below is skipped.
             Try
                 pt.J070311FS1(Mn.複保F, "7311")
                 pt.J070311FS2(Mn.複保F, "7311")
@@ -742,6 +742,7 @@ Partial Public Class JMENU1_K731
                 pt.J070311FS8("7311")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－３（１－１）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try

@@ -218,6 +218,7 @@ Partial Public Class JMENU1_K732
                 pt.J070321FS8("7323")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－３（２－３）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -335,6 +336,7 @@ Partial Public Class JMENU1_K732
                 pt.J070321FS8("7324")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－３（２－４）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -451,6 +453,7 @@ Partial Public Class JMENU1_K732
                 pt.J070321FS8("7325")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－３（２－５）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -568,6 +571,7 @@ Partial Public Class JMENU1_K732
                 pt.J070321FS8("7326")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－３（２－６）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try

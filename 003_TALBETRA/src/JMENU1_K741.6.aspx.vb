@@ -246,6 +246,7 @@ Partial Public Class JMENU1_K741
             Catch ex As Exception
                 ' The message names the form, so it must change together with the form code.
                 JMsgBox("準備処理　様式７－４（１－３）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -380,6 +381,7 @@ Partial Public Class JMENU1_K741
                 pt.J070411FS8("7414")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－４（１－４）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -514,6 +516,7 @@ Partial Public Class JMENU1_K741
                 pt.J070411FS8("7415")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－４（１－５）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -649,6 +652,7 @@ Partial Public Class JMENU1_K741
                 pt.J070411FS8("7416")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－４（１－６）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
