@@ -399,11 +399,12 @@ Partial Public Class JMENU1_K711
     End Sub
 
     ''' <summary>
-    ''' Non-numeric input falls back to the current insurer number instead of raising an error.
+    ''' Non-numeric input, or a number beyond the Integer range, falls back to the current insurer
+    ''' number instead of raising an error.
     ''' </summary>
     Protected Sub HCD_TextChanged(sender As Object, e As EventArgs) Handles HCD.TextChanged
 
-        If IsNumeric(HCD.Text) = False Then HCD.Text = CStr(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ)
+        If IsNumeric(HCD.Text) = False OrElse Math.Round(CDbl(HCD.Text)) > Integer.MaxValue OrElse Math.Round(CDbl(HCD.Text)) < Integer.MinValue Then HCD.Text = CStr(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ)
         gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = CInt(HCD.Text)
         pm.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = CInt(HCD.Text)
         ' The updated number is written to the session so later requests see the same insurer.

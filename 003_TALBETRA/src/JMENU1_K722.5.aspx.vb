@@ -655,13 +655,13 @@ Partial Public Class JMENU1_K722
     End Sub
 
     ''' <summary>
-    ''' A non-numeric entry, including an empty box, falls back to the current insurer number. The
-    ''' number is stored in the page global and in the session parameters, then shown padded to
-    ''' three digits, so "12" becomes "012".
+    ''' A non-numeric entry, including an empty box, or a number beyond the Integer range falls
+    ''' back to the current insurer number. The number is stored in the page global and in the
+    ''' session parameters, then shown padded to three digits, so "12" becomes "012".
     ''' </summary>
     Protected Sub HCD_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles HCD.TextChanged
 
-        If IsNumeric(HCD.Text) = False Then
+        If IsNumeric(HCD.Text) = False OrElse Math.Round(CDbl(HCD.Text)) > Integer.MaxValue OrElse Math.Round(CDbl(HCD.Text)) < Integer.MinValue Then
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
         End If
 
