@@ -238,6 +238,11 @@ Partial Public Class JMENU1
 
         Catch ex As Exception
 
+            gLog = 1
+            pm.gLock = 1
+            Session("Param") = pm
+            Call JMsgBox("SysLock_Get ", ex.Message)
+
         Finally
 
             If k_Reader IsNot Nothing Then k_Reader.Dispose()
