@@ -23,14 +23,10 @@ Partial Public Class JMENU1
         ' to the caller.
         CSV出力処理 = False
 
-        WW_年度 = 年度_SV.Value
-        ' Val reads only the leading numeric part and the resulting Double is stored back as text,
-        ' so "0012" becomes "12" and a non-numeric value becomes "0". These normalized codes, not
-        ' the raw hidden-field text, go into the folder name and every export call.
-        WW_TCD = Val(TCD_SV.Value)
-        ' Same conversion as the office code: leading zeros are dropped, and an empty or
-        ' non-numeric value turns into "0".
-        WW_HCD = Val(HCD_SV.Value)
+        ' The keys come from the signed-in session values, not from the hidden fields posted back.
+        WW_年度 = gﾈﾝﾄﾞ.ToString("yyyy/MM/dd")
+        WW_TCD = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString()
+        WW_HCD = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString()
 
         ' The work root comes from the WorkPath app setting. Paths below are joined with a literal
         ' backslash, so the setting is used as a Windows folder path.

@@ -154,9 +154,9 @@ Partial Public Class JMENU1_K711
         Dim wDB_OPEN As Boolean = False
         Dim wTRANSACTION As Boolean = False
 
-        wﾈﾝﾄﾞ = 年度_SV.Value
-        wTCD = CDbl(Val(TCD_SV.Value))
-        wHCD = CDbl(Val(HCD_SV.Value))
+        wﾈﾝﾄﾞ = gﾈﾝﾄﾞ.ToString("yyyy/MM/dd")
+        wTCD = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString()
+        wHCD = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString()
         Dim wWorkPath As String = System.Configuration.ConfigurationManager.AppSettings("WorkPath")
         Dim pUser As String = "OUT_" & wTCD & wHCD & "_" & DateTime.Now.ToString("yyyyMMdd") & "_" & DateTime.Now.ToString("HHmmss") & DateTime.Now.Millisecond.ToString("000")
 

@@ -181,9 +181,9 @@ Partial Public Class JMENU1_K722
         Dim wTran As Boolean = False        'トランザクション開始の可否
         CSV出力処理 = False
 
-        wF1 = Me.年度_SV.Value
-        wF2 = Microsoft.VisualBasic.Val(Me.TCD_SV.Value)
-        w作表 = Microsoft.VisualBasic.Val(Me.HCD_SV.Value)
+        wF1 = gﾈﾝﾄﾞ.ToString("yyyy/MM/dd")
+        wF2 = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString()
+        w作表 = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString()
 
         '帳票出力用の展開先パス　取得
         Dim wPath As String = ConfigurationManager.AppSettings("WorkPath")

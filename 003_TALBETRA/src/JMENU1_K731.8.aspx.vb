@@ -166,9 +166,9 @@ Partial Public Class JMENU1_K731
 
         CSV出力処理 = False
 
-        hNendo = Me.年度_SV.Value
-        hTCode = Val(TCD_SV.Value)
-        hHCode = Val(HCD_SV.Value)
+        hNendo = gﾈﾝﾄﾞ.ToString("yyyy/MM/dd")
+        hTCode = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString()
+        hHCode = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString()
 
         Dim hWorkPath As String = System.Configuration.ConfigurationManager.AppSettings("WorkPath")
         Dim hFOLDER As String = "OUT_" & hTCode & hHCode & "_" & Date.Now.ToString("yyyyMMdd") & "_" & Date.Now.ToString("HHmmss") & Date.Now.Millisecond.ToString("000")
