@@ -108,7 +108,7 @@ Partial Public Class JMENU1_K711
             Try
                 DWNAME.Value = ""
                 DWPATH.Value = ""
-                If Not IsInsideFolder(System.Configuration.ConfigurationManager.AppSettings("WorkPath"), buff2) Then
+                If Not IsInsideFolder(System.Configuration.ConfigurationManager.AppSettings("WorkPath"), buff2) OrElse Not String.Equals(buff2, CType(Session.Item("JMENU1_K711_DWPATH"), String)) Then
                     Exit Try
                 End If
                 Dim Response As System.Web.HttpResponse = System.Web.HttpContext.Current.Response
@@ -252,6 +252,7 @@ Partial Public Class JMENU1_K711
 
             DWNAME.Value = CSV.Value
             DWPATH.Value = wWorkPath & "\" & pUser & "\" & CSV.Value
+            Session.Item("JMENU1_K711_DWPATH") = DWPATH.Value
             処理.Value = "ダウンロード"
 
             cm.Log_Put(userid.Value, wﾈﾝﾄﾞ, wﾈﾝﾄﾞ, HNM.Text, "実績報告", "ＣＳＶ出力処理　" & 様式名 & "（正常終了）", "")
