@@ -444,6 +444,7 @@ Partial Public Class JMENU1_K721
         Try
             pReadF = True : pSet様式名 = 様式名 : pFILE_NAME = ファイル名
             様式.Value = SET表識別 : CSV.Value = pFILE_NAME : 様式名称.Value = pSet様式名 : 処理.Value = "出力処理"
+            CSVFILE_NAME_SET = True
         Catch ex As Exception
             MSG_STR.Value = ex.Message : MSG_KBN.Value = "1" : CSVFILE_NAME_SET = False
         Finally

@@ -106,6 +106,7 @@ Partial Public Class JMENU1_K722
 			Me.CSV.Value = wFNAME
 			Me.様式名称.Value = w様式名
 			Me.処理.Value = "出力処理"
+			CSVFILE_NAME_SET = True
 		Catch ex As Exception
 			MSG_STR.Value = ex.Message
 			MSG_KBN.Value = "1"
