@@ -214,4 +214,14 @@ Public Class JMenuJobTests
         Assert.EndsWith("/TALBETRA/JMENU1.aspx", JMenuDb.PagePath(w))
     End Sub
 
+    ''' <summary>K メニューの保険者番号の欄に Integer を超える数を入れると、エラー画面へ行かず今の保険者番号に戻る</summary>
+    <Fact>
+    Public Sub Kメニューの保険者番号に大きすぎる数()
+        Dim w As WebForm = Menu("JMENU1", 331)
+        w.Post("様07031K")
+        w.Post(Nothing, New Dictionary(Of String, String) From {{"__EVENTTARGET", "HCD"}, {"HCD", "99999999999"}})
+        Assert.EndsWith("/TALBETRA/JMENU1_K731.aspx", JMenuDb.PagePath(w))
+        Assert.Equal("331", w.Value("HCD"))
+    End Sub
+
 End Class
