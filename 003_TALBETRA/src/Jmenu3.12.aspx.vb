@@ -54,6 +54,9 @@ Partial Public Class JMENU3
             Session("Param") = pm
 
         Catch ex As Exception
+            Recordcnt = 1
+            pm.gLock = 1
+            Call JMsgBox("SysLock_Get ", ex.Message)
         Finally
             If dr IsNot Nothing Then dr.Dispose()
             cn.Dispose()
