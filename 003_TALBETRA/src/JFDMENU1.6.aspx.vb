@@ -98,7 +98,7 @@ Partial Public Class JFDMENU1
             strSQL = strSQL & ";"
             odbReader = odbSQL.ExecuteSql2(strSQL, -1)
 
-            If odbReader.HasRows = True Then
+            If odbReader.HasRows = True AndAlso odbReader.Read() Then
                 If IsDBNull(odbReader("TALBETRA_YM")) = False Then
                     l_SVﾈﾝﾄﾞ = odbReader("TALBETRA_YM") & "/01/01"
                 Else

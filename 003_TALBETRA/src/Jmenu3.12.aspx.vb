@@ -29,7 +29,7 @@ Partial Public Class JMENU3
             SqlStr = SqlStr & ";"
             dr = cn.ExecuteSql2(SqlStr, -1)
 
-            If dr.HasRows Then
+            If dr.HasRows AndAlso dr.Read() Then
                 If Not IsDBNull(dr("TALBETRA_YM")) Then
                     daylimit = dr("TALBETRA_YM") & "/01/01"
                 Else
