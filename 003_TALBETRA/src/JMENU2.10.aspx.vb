@@ -67,8 +67,9 @@ Partial Public Class JMENU2
                 pt.J07015FS8()
             Catch ex As Exception
                 ' A failure in any S step is shown to the user and the remaining S steps are
-                ' skipped. The print or CSV branch below still runs afterwards.
+                ' skipped. The print or CSV branch below is skipped too.
                 Call JMsgBox("準備処理　様式７－１（５）附表", ex.Message)
+                Exit Sub
             Finally
                 ' pt is closed on success and on failure alike.
                 pt.Close()
@@ -195,6 +196,7 @@ Partial Public Class JMENU2
                 pt.J07016FS8()
             Catch ex As Exception
                 Call JMsgBox("準備処理　様式７－１（６）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -314,6 +316,7 @@ Partial Public Class JMENU2
                 pt.J07021FS8()
             Catch ex As Exception
                 Call JMsgBox("準備処理　様式７－２（１）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -389,6 +392,7 @@ Partial Public Class JMENU2
                 pt.J07021FZS8()
             Catch ex As Exception
                 Call JMsgBox("準備処理　様式７－２（１）附表続紙", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -571,6 +575,7 @@ Partial Public Class JMENU2
                 pt.J07022FS8()
             Catch ex As Exception
                 Call JMsgBox("準備処理　様式７－２（２）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try

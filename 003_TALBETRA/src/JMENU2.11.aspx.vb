@@ -184,6 +184,7 @@ Partial Public Class JMENU2
                 pt.J07024FS8()
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－２（４）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -290,6 +291,7 @@ Partial Public Class JMENU2
                 pt.J07025FS8()
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－２（５）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -397,6 +399,7 @@ Partial Public Class JMENU2
                 pt.J07026FS8()
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－２（６）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -506,6 +509,7 @@ Partial Public Class JMENU2
                 pt.J07031FS8()
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－３（１）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try

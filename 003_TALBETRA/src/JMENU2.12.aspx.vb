@@ -145,6 +145,7 @@ Partial Public Class JMENU2
                 pt.J07032FS8()
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－３（２）附表", ex.Message)
+                Exit Sub
             Finally
                 ' The close sits in Finally so pt is closed even when a step throws.
                 pt.Close()
@@ -276,6 +277,7 @@ Partial Public Class JMENU2
                 pt.J07033FS8()
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－３（３）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -368,6 +370,7 @@ Partial Public Class JMENU2
                 pt.J07034FS8()
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－３（４）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -460,6 +463,7 @@ Partial Public Class JMENU2
                 pt.J07035FS8()
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－３（５）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try

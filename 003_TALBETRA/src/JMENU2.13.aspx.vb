@@ -66,6 +66,7 @@ Partial Public Class JMENU2
                 pt.J07036FS8()
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－３（６）附表", ex.Message)
+                Exit Sub
             Finally
                 ' Finally closes pt whether preparation succeeded or threw.
                 pt.Close()
@@ -189,6 +190,7 @@ Partial Public Class JMENU2
                 pt.J07041FS8()
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－４（１）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
 
@@ -354,6 +356,7 @@ Partial Public Class JMENU2
                 pt.J07043FS8()
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－４（３）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
 
@@ -464,6 +467,7 @@ Partial Public Class JMENU2
                 pt.J07045FS8()
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－４（５）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
 
@@ -570,6 +574,7 @@ Partial Public Class JMENU2
                 pt.J07046FS8()
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－４（６）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
 

@@ -100,7 +100,7 @@ Partial Public Class JMENU2
             pt.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
             pt.gdiv = gdiv
             ' If one step throws, the later steps are skipped and the message goes to JMsgBox.
-            ' Finally still closes pt, and the print and CSV blocks below are still reached.
+            ' Finally still closes pt, and the print and CSV blocks below are skipped.
             Try
                 Call pt.J0801FS1(Mn.複保F)
                 Call pt.J0801FS2(Mn.複保F)
@@ -112,6 +112,7 @@ Partial Public Class JMENU2
                 Call pt.J0801FS8()
             Catch ex As Exception
                 Call JMsgBox("準備処理　様式８－１附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -224,6 +225,7 @@ Partial Public Class JMENU2
                 Call pt.J08021FS8()
             Catch ex As Exception
                 Call JMsgBox("準備処理　様式８－２（１）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -304,6 +306,7 @@ Partial Public Class JMENU2
                 Call pt.J08021FZS8()
             Catch ex As Exception
                 Call JMsgBox("準備処理　様式８－２（１）附表続紙", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -417,6 +420,7 @@ Partial Public Class JMENU2
                 Call pt.J08022FS8()
             Catch ex As Exception
                 Call JMsgBox("準備処理　様式８－２（２）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try

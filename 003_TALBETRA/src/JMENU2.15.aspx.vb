@@ -62,8 +62,8 @@ Partial Public Class JMENU2
             pt.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
             pt.gdiv = gdiv
             ' S1 to S8 run in this order, and only S1 to S4 take Mn.複保F. An exception skips the
-            ' remaining steps and is shown through JMsgBox, after which the print or CSV branch
-            ' below still runs.
+            ' remaining steps and is shown through JMsgBox, and the print or CSV branch below is
+            ' skipped.
             Try
                 pt.J08031FS1(Mn.複保F)
                 pt.J08031FS2(Mn.複保F)
@@ -75,6 +75,7 @@ Partial Public Class JMENU2
                 pt.J08031FS8()
             Catch ex As Exception
                 JMsgBox("準備処理　様式８－３（１）附表", ex.Message)
+                Exit Sub
             Finally
                 ' Close sits in Finally so pt is closed whether preparation completes or throws.
                 pt.Close()
@@ -202,6 +203,7 @@ Partial Public Class JMENU2
                 pt.J08032FS8()
             Catch ex As Exception
                 JMsgBox("準備処理　様式８－３（２）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -317,6 +319,7 @@ Partial Public Class JMENU2
                 pt.J0804FS8()
             Catch ex As Exception
                 JMsgBox("準備処理　様式８－４附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try

@@ -320,6 +320,7 @@ Partial Public Class JMENU2
                 pt.J07011FS8()
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－１（１）附表", ex.Message)
+                Exit Sub
             Finally
                 ' pt is closed whether preparation succeeded or failed.
                 pt.Close()
@@ -396,6 +397,7 @@ Partial Public Class JMENU2
                 pt.J07011FZS8()
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－１（１）附表続紙", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -564,6 +566,7 @@ Partial Public Class JMENU2
                 pt.J07013FS8()
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－１（３）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
