@@ -112,6 +112,8 @@ Partial Public Class JMENU3
                 ' status are written before it. Anything placed after this line inside the Try
                 ' would never run.
                 Response.Redirect(strPara)
+            Catch ex As System.Threading.ThreadAbortException
+                Throw
             Catch ex As Exception
                 ' An exception raised while building the URL, logging or setting the status is
                 ' shown with its message, and the click ends without leaving the page.
@@ -163,6 +165,8 @@ Partial Public Class JMENU3
                 cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, "都道府県計", "実績報告", "集計処理　別紙６（１）")
                 Prs_状況Set()               'メニュー状況セット
                 Response.Redirect(strPara)
+            Catch ex As System.Threading.ThreadAbortException
+                Throw
             Catch ex As Exception
                 JMsgBox("集計処理", ex.Message)
             Finally
@@ -247,6 +251,8 @@ Partial Public Class JMENU3
                 cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, "都道府県計", "実績報告", "集計処理　別紙６（２）")
                 Prs_状況Set()               'メニュー状況セット
                 Response.Redirect(strPara)
+            Catch ex As System.Threading.ThreadAbortException
+                Throw
             Catch ex As Exception
                 JMsgBox("集計処理", ex.Message)
             Finally
@@ -324,6 +330,8 @@ Partial Public Class JMENU3
                 cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, "都道府県計", "実績報告", "集計処理　別紙８（１・２）")
                 Prs_状況Set()               'メニュー状況セット
                 Response.Redirect(strPara)
+            Catch ex As System.Threading.ThreadAbortException
+                Throw
             Catch ex As Exception
                 JMsgBox("集計処理", ex.Message)
             Finally
@@ -394,6 +402,8 @@ Partial Public Class JMENU3
                 cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, "都道府県計", "実績報告", "集計処理　市町村計")
                 Prs_状況Set()               'メニュー状況セット
                 Response.Redirect(strPara)
+            Catch ex As System.Threading.ThreadAbortException
+                Throw
             Catch ex As Exception
                 JMsgBox("集計処理", ex.Message)
             Finally

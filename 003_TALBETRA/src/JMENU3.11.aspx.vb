@@ -458,6 +458,8 @@ Partial Public Class JMENU3
 
 
                 Response.Redirect(URL)
+            Catch ex As System.Threading.ThreadAbortException
+                Throw
             Catch ex As Exception
                 Call JMsgBox("集計処理", ex.Message)
             Finally

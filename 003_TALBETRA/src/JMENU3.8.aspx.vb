@@ -48,6 +48,8 @@ Partial Public Class JMENU3
 
                 Response.Redirect(wURL)
 
+            Catch ex As System.Threading.ThreadAbortException
+                Throw
             Catch ex As Exception
                 ' The exception text is shown to the user as is, and the run is not retried.
                 JMsgBox("集計処理", ex.Message)
@@ -218,6 +220,8 @@ Partial Public Class JMENU3
                 ' ahead of it.
                 Response.Redirect(wURL)
 
+            Catch ex As System.Threading.ThreadAbortException
+                Throw
             Catch ex As Exception
                 JMsgBox("集計処理", ex.Message)
             Finally
@@ -369,6 +373,8 @@ Partial Public Class JMENU3
 
                 Response.Redirect(wURL)
 
+            Catch ex As System.Threading.ThreadAbortException
+                Throw
             Catch ex As Exception
                 JMsgBox("集計処理", ex.Message)
             Finally
@@ -521,6 +527,8 @@ Partial Public Class JMENU3
 
                 Response.Redirect(wURL)
 
+            Catch ex As System.Threading.ThreadAbortException
+                Throw
             Catch ex As Exception
                 JMsgBox("集計処理", ex.Message)
             Finally
@@ -674,6 +682,8 @@ Partial Public Class JMENU3
 
                 Response.Redirect(wURL)
 
+            Catch ex As System.Threading.ThreadAbortException
+                Throw
             Catch ex As Exception
                 JMsgBox("集計処理", ex.Message)
             Finally
@@ -824,6 +834,8 @@ Partial Public Class JMENU3
 
                 Response.Redirect(wURL)
 
+            Catch ex As System.Threading.ThreadAbortException
+                Throw
             Catch ex As Exception
                 JMsgBox("集計処理", ex.Message)
             Finally

@@ -330,6 +330,8 @@ Partial Class JMENU3
 
                 Response.Redirect(url)
 
+            Catch ex As System.Threading.ThreadAbortException
+                Throw
             Catch ex As Exception
                 JMsgBox("集計処理", ex.Message)
             Finally
@@ -512,6 +514,8 @@ Partial Class JMENU3
 
                 Response.Redirect(url)
 
+            Catch ex As System.Threading.ThreadAbortException
+                Throw
             Catch ex As Exception
                 JMsgBox("集計処理", ex.Message)
             Finally
