@@ -284,7 +284,7 @@ Partial Public Class JMENU2
         If msg <> "" Then
 
             Dim w As String() = Split(msg, ",")
-            JMsgBox2(w(0), w(1))
+            JMsgBox2(w(0), If(w.Length > 1, w(1), ""))
 
         End If
 
