@@ -346,6 +346,7 @@ Partial Public Class JFDMENU2
                 Dim p As Process = Process.Start(HttpContext.Current.Server.MapPath("./") & "/bin/LHA32.EXE", arg0 & " " & arg1 & " " & arg2 & " " & arg3)
                 p.WaitForExit()
                 Dim rch As Long = p.ExitCode
+                p.Dispose()
                 If rch <> 0 Then
                     MSG_STR.Value = "ファイルの圧縮に失敗しました。ERR:" & ErrorMessage_Unlha32(rch)
                     MSG_KBN.Value = "1"
