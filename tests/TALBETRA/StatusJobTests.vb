@@ -140,4 +140,18 @@ Public Class StatusJobTests
         Assert.Equal("EJ04001", TestDb.Value("SELECT ERRCD FROM HJERR WHERE TCD = 39 AND HCD = 396 AND 正誤 = '×'"))
     End Sub
 
+    ''' <summary>
+    ''' 組合の JMENU1：データ２１（KBN 7211～721A）の 30 の台帳（JISY08KF721 とその Z、JISY08K7）がそろうと有無Y07021K は「有」。
+    ''' データ０７ の台帳（JISY08KF711 の 7116）がなくても変わらない
+    ''' </summary>
+    <Fact>
+    Public Sub データ21の台帳がそろうと有無Y07021Kが有()
+        For Each k As String In {"7211", "7212", "7213", "7214", "7215", "7216", "7217", "7218", "7219", "721A"}
+            TestDb.Exec("INSERT INTO JISY08KF721 (NENDO, TCD, HCD, DIV, KBN) VALUES ('2021/01/01', 39, 396, 1, ?), ('2021/01/01', 39, 396, 1, ?)", k, k & "Z")
+            TestDb.Exec("INSERT INTO JISY08K7 (NENDO, TCD, HCD, DIV, KBN) VALUES ('2021/01/01', 39, 396, 1, ?)", k)
+        Next
+        Dim w As WebForm = Menu("JMENU1", 396)
+        Assert.Matches("<span id=""有無Y07021K""[^>]*>有</span>", w.Html)
+    End Sub
+
 End Class
