@@ -288,6 +288,7 @@ LHA_UN01_EXIT:
                             Dim cmd As Diagnostics.Process = Diagnostics.Process.Start(System.Web.HttpContext.Current.Server.MapPath("./") + "/bin/LHA32.EXE", arg1 & " " & arg2 & " """ & path_name & """ " & arg3)
                             cmd.WaitForExit()
                             Dim cdResult As Long = cmd.ExitCode
+                            cmd.Dispose()
                             ' A failed archive is logged with its name and exit code. It is
                             ' skipped before intIN_CNT and moCNT are incremented.
                             If cdResult <> 0 Then
