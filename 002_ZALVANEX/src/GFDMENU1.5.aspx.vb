@@ -463,6 +463,7 @@ Partial Public Class GFDMENU1
                 ' longer open when they are deleted.
                 PS.WaitForExit()
                 Dim ret As Long = PS.ExitCode
+                PS.Dispose()
                 ' The temporary inputs are removed before the exit code is checked, so they are
                 ' gone on failure too.
                 File.Delete(WorkDir & "\" & DownFileName & SkipFileName)

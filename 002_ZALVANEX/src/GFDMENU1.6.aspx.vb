@@ -211,7 +211,9 @@ Partial Public Class GFDMENU1
                     Dim fsaki As String = Chr(&H22) & www_path & Chr(&H22)
                     Dim fp As Process = Process.Start(HttpContext.Current.Server.MapPath("./") & "/bin/LHA32.EXE", e & " " & fparam & " " & fmoto & " " & fsaki)
                     fp.WaitForExit()
-                    If fp.ExitCode <> 0 Then
+                    Dim fpExitCode As Long = fp.ExitCode
+                    fp.Dispose()
+                    If fpExitCode <> 0 Then
                         clsCom.Log_Put(userid.Value, TWK_STYM, TWK_EDYM, HNAME.Text, "事業月報", "データ入力：LHA解凍エラー:" & hkmoto, "")
                         MSG_STR.Value = "ファイルの解凍に失敗しました。"
                         MSG_KBN.Value = "1"

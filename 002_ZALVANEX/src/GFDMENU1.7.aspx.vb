@@ -116,8 +116,10 @@ Partial Public Class GFDMENU1
                     processObj = Diagnostics.Process.Start(System.Web.HttpContext.Current.Server.MapPath("./") & _
                     "/bin/LHA32.EXE", com & " " & opt & " " & lhaF & " " & desti)
                     processObj.WaitForExit()
+                    Dim processExitCode As Long = processObj.ExitCode
+                    processObj.Dispose()
 
-                    If processObj.ExitCode <> 0 Then
+                    If processExitCode <> 0 Then
                         w_halt += 1
                         Cm.Log_Put(userid.Value, ws_TUKI, ws_ETUKI, TNAME.Text, "事業月報", "データ入力：LHA解凍エラー:" & drI("圧縮ファイル"), "")
                         GoTo L_0130

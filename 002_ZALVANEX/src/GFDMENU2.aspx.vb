@@ -1383,6 +1383,7 @@ Public Class GFDMENU2
                                                                                   StrCMDLINE4)
                     myProcess.WaitForExit() 'プロセスが終了するのを待つ
                     Dim cBC_EXIT_CODE As Long = myProcess.ExitCode
+                    myProcess.Dispose()
                     If cBC_EXIT_CODE <> 0 Then
                         MSG_STR.Value = "ファイルの圧縮に失敗しました。ERR:" & ErrorMessage_Unlha32(cBC_EXIT_CODE)
                         MSG_KBN.Value = "1"
@@ -1913,6 +1914,7 @@ Public Class GFDMENU2
                                                                                   StrCMDLINE4)
                     myProcess.WaitForExit() 'プロセスが終了するのを待つ
                     Dim cBC_EXIT_CODE As Long = myProcess.ExitCode
+                    myProcess.Dispose()
                     If cBC_EXIT_CODE <> 0 Then
                         MSG_STR.Value = "ファイルの圧縮に失敗しました。ERR:" & ErrorMessage_Unlha32(cBC_EXIT_CODE)
                         MSG_KBN.Value = "1"
