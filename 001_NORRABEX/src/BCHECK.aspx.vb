@@ -53,7 +53,7 @@ Public Class BCHECK
 
             ' The name is unique per user and start time down to milliseconds. It is kept in the
             ' page's view state so later ticks of this page read the same file.
-            Dim pResultFile As String = System.Configuration.ConfigurationManager.AppSettings("WorkPath") + "\" + guserid + DateTime.Now.ToString("yyyyMMddhhmmssfff") + ".tmp"
+            Dim pResultFile As String = System.Configuration.ConfigurationManager.AppSettings("WorkPath") + "\" + guserid + DateTime.Now.ToString("yyyyMMddHHmmssfff") + ".tmp"
             ViewState("ResultFile") = pResultFile
             Dim wDB As String = "kokuho"
             If Not Session("DSN") Is Nothing Then

@@ -121,7 +121,7 @@ Public Class ClsPrint
         Dim OutFile As String = ""
         ' The prefix "Pdfg" keeps merged files apart from single reports named "Pdf". gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
         ' 5 gives "Pdfg005" followed by the 17-digit stamp.
-        OutFile = "Pdfg" & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("d3") & System.DateTime.Now.ToString("yyyyMMddhhmmssfff") & ".pdf"
+        OutFile = "Pdfg" & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("d3") & System.DateTime.Now.ToString("yyyyMMddHHmmssfff") & ".pdf"
         Try
 
             '配列のPDFをすべて結合する
@@ -258,7 +258,7 @@ Public Class ClsPrint
             ' Same scheme as Pdf_Add with prefix "Pdf": gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ 5 gives "Pdf005" plus a
             ' 17-digit stamp. "d3" is a minimum width, so 1234 stays "1234". The name is unique
             ' only to the millisecond, and FileMode.Create overwrites a file of the same name.
-            OutFile = "Pdf" & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("d3") & System.DateTime.Now.ToString("yyyyMMddhhmmssfff") & ".pdf"
+            OutFile = "Pdf" & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("d3") & System.DateTime.Now.ToString("yyyyMMddHHmmssfff") & ".pdf"
 
             ' The target folder must already exist; FileStream does not create it.
             Dim fo As New FileStream(PdfPath & "/" & OutFile, FileMode.Create)

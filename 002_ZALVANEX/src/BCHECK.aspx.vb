@@ -56,7 +56,7 @@ Public Class BCHECK
             ' The name is the user id plus a millisecond timestamp. It is kept in the page's view
             ' state so that every later tick of this page reads the same status file.
             Dim resultfile2 As String = ConfigurationManager.AppSettings("WorkPath") + "\" +
-                                        guserid + Date.Now.ToString("yyyyMMddhhmmssfff") + ".tmp"
+                                        guserid + Date.Now.ToString("yyyyMMddHHmmssfff") + ".tmp"
             ViewState("ResultFile") = resultfile2
 
             Dim dsn As String = "kokuho"

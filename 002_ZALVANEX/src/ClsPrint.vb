@@ -97,7 +97,7 @@ Partial Public Class ClsPrint
         ' The "Pdfg" prefix keeps merged files apart from the "Pdf" single-report files in the
         ' same folder. The insurer number is padded to three digits, so 5 becomes "005", followed
         ' by a millisecond timestamp.
-        Dim fname As String = "Pdfg" + gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("d3") + DateTime.Now.ToString("yyyyMMddhhmmssfff") + ".pdf"
+        Dim fname As String = "Pdfg" + gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("d3") + DateTime.Now.ToString("yyyyMMddHHmmssfff") + ".pdf"
 
         Try
             If pPdf.Count = 0 Then
@@ -194,7 +194,7 @@ Partial Public Class ClsPrint
             lr.DataSources.Add(reportDataSource)
             lr.Refresh()
             Dim bytes() As Byte = lr.Render("PDF")
-            Dim fname As String = "Pdf" + gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("d3") + DateTime.Now.ToString("yyyyMMddhhmmssfff") + ".pdf"
+            Dim fname As String = "Pdf" + gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("d3") + DateTime.Now.ToString("yyyyMMddHHmmssfff") + ".pdf"
 
             Using fs As New System.IO.FileStream(PdfPath + "/" + fname, IO.FileMode.Create)
                 fs.Write(bytes, 0, bytes.Length)

@@ -67,7 +67,7 @@ Public Class GCHECK
             Dim chkargs As String()
             ' The file name is built from the user id plus a millisecond timestamp, so each run by
             ' a user gets its own result file under the WorkPath setting.
-            pResultFile = System.Configuration.ConfigurationManager.AppSettings("WorkPath") & "\" & guserid & DateTime.Now.ToString("yyyyMMddhhmmssfff") & ".tmp"
+            pResultFile = System.Configuration.ConfigurationManager.AppSettings("WorkPath") & "\" & guserid & DateTime.Now.ToString("yyyyMMddHHmmssfff") & ".tmp"
             ViewState("ResultFile") = pResultFile
 
             Dim dsn = "kokuho"

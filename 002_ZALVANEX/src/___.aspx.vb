@@ -66,7 +66,7 @@ Public Class 実行中
         Dim retstr As String
         If Timer1.Interval = 1000 Then
             Timer1.Interval = 10000
-            Dim ResultFile As String = System.Configuration.ConfigurationManager.AppSettings("WorkPath") & "\" & guserid & System.DateTime.Now.ToString("yyyyMMddhhmmssfff") & ".tmp"
+            Dim ResultFile As String = System.Configuration.ConfigurationManager.AppSettings("WorkPath") & "\" & guserid & System.DateTime.Now.ToString("yyyyMMddHHmmssfff") & ".tmp"
             ViewState("ResultFile") = ResultFile
             '接続先の取得
             Dim DB_DSN = "kokuho"
