@@ -77,8 +77,11 @@ Public Class JBC13印
 
         Try
             cn.Connect("kokuho", "kokuho", "<password>", -1)
-            ds = cn.ExecuteSql3(stmt1, -1)
-            cn.Disconnect()
+            Try
+                ds = cn.ExecuteSql3(stmt1, -1)
+            Finally
+                cn.Disconnect()
+            End Try
 
             ' Reset drops any earlier definition and data sources, so the Add below leaves exactly
             ' one source.
