@@ -142,4 +142,34 @@ Public Class OtherFormJobTests
         Assert.Equal(0, CInt(TestDb.Value("SELECT 集計F FROM 状況県F WHERE TCD = 38 AND HCD = 0 AND DIV = 'J'")))
     End Sub
 
+    ''' <summary>
+    ''' 事業名設定（附表設定J）：附表に J0001 が NULL の行（入力画面が先に作った行）があっても、様式を選ぶと続く行の事業名を
+    ''' 読み込む（県 59・保険者 591 の行を使う）
+    ''' </summary>
+    <Fact>
+    Public Sub 附表設定J_J0001がNULLの行があっても後の行を読む()
+        TestDb.Exec("DELETE FROM JISY08F121 WHERE TCD = 59")
+        TestDb.Exec("DELETE FROM 保険者マスタ WHERE TCD = 59")
+        TestDb.Exec("DELETE FROM 地単名称ﾏｽﾀ WHERE CD = '590100'")
+        TestDb.Exec("INSERT INTO 保険者マスタ (TCD, HCD, HNM) VALUES (59, 591, ?)", "テスト市５９")
+        TestDb.Exec("INSERT INTO 地単名称ﾏｽﾀ (CD, 事業名) VALUES ('590100', ?)", "テスト事業５９")
+        TestDb.Exec("INSERT INTO JISY08F121 (NENDO, TCD, HCD, DIV, J0001) VALUES (?, 59, 591, 1, NULL), (?, 59, 591, 2, '590100')", 年度, 年度)
+        Try
+            Dim w As New WebForm
+            w.Get("/KLKYO/login.aspx")
+            w.Post("LOGIN", New Dictionary(Of String, String) From {
+                {"USERID", "user59"}, {"TCD", "59"}, {"HCD", "591"}, {"NENGETSU", "2025/03/01"}, {"NENDO", "2024/01/01"}})
+            w.Get("/TALBETRA/JMENU1.aspx")
+            w.Post("事業名設定")
+            Assert.Equal("/TALBETRA/附表設定J.aspx", Uri.UnescapeDataString(w.Url.AbsolutePath))
+            w.Post(Nothing, New Dictionary(Of String, String) From {{"__EVENTTARGET", "様式名"}, {"様式名", "070101"}})
+            Assert.DoesNotContain("alert(", w.Html)
+            Assert.Matches("(?s)name=""事業名1_02""[^>]*>(?:(?!</select>).)*<option selected=""selected"" value=""5901"">", w.Html)
+        Finally
+            TestDb.Exec("DELETE FROM JISY08F121 WHERE TCD = 59")
+            TestDb.Exec("DELETE FROM 保険者マスタ WHERE TCD = 59")
+            TestDb.Exec("DELETE FROM 地単名称ﾏｽﾀ WHERE CD = '590100'")
+        End Try
+    End Sub
+
 End Class
