@@ -78,7 +78,7 @@ Partial Public Class JCHECK
             Timer1.Interval = 10000  '10秒
 
             ' ﾜｰｸﾌｧｲﾙを作成
-            Dim rFile As String = ConfigurationManager.AppSettings("WorkPath") & "\" & guserid & DateTime.Now.ToString("yyyyMMddhhmmssfff") & ".tmp"
+            Dim rFile As String = ConfigurationManager.AppSettings("WorkPath") & "\" & guserid & DateTime.Now.ToString("yyyyMMddHHmmssfff") & ".tmp"
             ' Each postback gets a new page instance, so later ticks read the result file path
             ' back from the page's view state.
             ViewState("ResultFile") = rFile

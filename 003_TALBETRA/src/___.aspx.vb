@@ -66,7 +66,7 @@ Partial Public Class 実行中
 
             '2019/07/29 タスク一覧対応 結果ファイル名設定 START
             '読込処理結果ファイル
-            Dim savetbl As String = System.Configuration.ConfigurationManager.AppSettings("WorkPath") & "\" & guserid & DateTime.Now.ToString("yyyyMMddhhmmssfff") & ".tmp"
+            Dim savetbl As String = System.Configuration.ConfigurationManager.AppSettings("WorkPath") & "\" & guserid & DateTime.Now.ToString("yyyyMMddHHmmssfff") & ".tmp"
             ' Later ticks of this page read this same path from its view state.
             ViewState("ResultFile") = savetbl
             '2019/07/29 タスク一覧対応 結果ファイル名設定 E N D
