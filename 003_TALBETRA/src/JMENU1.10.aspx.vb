@@ -268,6 +268,7 @@ Partial Public Class JMENU1
                 pt.J07011FS8()
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－１（１）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -335,6 +336,7 @@ Partial Public Class JMENU1
                 pt.J07011FZS8()
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－１（１）附表続紙", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -459,6 +461,7 @@ Partial Public Class JMENU1
             Catch ex As Exception
                 ' The message names this 附表, so a failure can be traced to its preparation.
                 JMsgBox("準備処理　様式７－１（３）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try

@@ -122,6 +122,7 @@ Partial Public Class JMENU1
                 pt.J0801FS8()
             Catch ex As Exception
                 JMsgBox("準備処理　様式８－１附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -232,6 +233,7 @@ Partial Public Class JMENU1
                 pt.J08021FS8()
             Catch ex As Exception
                 JMsgBox("準備処理　様式８－２（１）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -305,6 +307,7 @@ Partial Public Class JMENU1
                 pt.J08021FZS8()
             Catch ex As Exception
                 JMsgBox("準備処理　様式８－２（１）附表続紙", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -417,6 +420,7 @@ Partial Public Class JMENU1
                 pt.J08022FS8()
             Catch ex As Exception
                 JMsgBox("準備処理　様式８－２（２）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try

@@ -63,7 +63,7 @@ Partial Public Class JMENU1
             pt.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
             pt.gdiv = gdiv          '端数処理区分
             ' A failure in any step skips the steps after it and shows the message, and Finally
-            ' still closes pt. The print and CSV steps below run even after a failure.
+            ' still closes pt. The print and CSV steps below are skipped after a failure.
             Try
                 pt.J08031FS1(Mn.複保F)
                 pt.J08031FS2(Mn.複保F)
@@ -75,6 +75,7 @@ Partial Public Class JMENU1
                 pt.J08031FS8()
             Catch ex As Exception
                 JMsgBox("準備処理　様式８－３（１）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -211,6 +212,7 @@ Partial Public Class JMENU1
                 pt.J08032FS8()
             Catch ex As Exception
                 JMsgBox("準備処理　様式８－３（２）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -336,6 +338,7 @@ Partial Public Class JMENU1
                 pt.J0804FS8()
             Catch ex As Exception
                 JMsgBox("準備処理　様式８－４附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try

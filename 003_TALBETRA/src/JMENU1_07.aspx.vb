@@ -66,7 +66,7 @@ Partial Public Class JMENU1
             pt.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
             pt.gdiv = gdiv
             ' A failure in any step is reported through JMsgBox and the remaining steps are
-            ' skipped. The handler still goes on to the print and CSV sections below, and Finally
+            ' skipped. The handler then ends before the print and CSV sections below, and Finally
             ' closes pt either way.
             Try
                 pt.J07036FS1(Mn.複保F)
@@ -79,6 +79,7 @@ Partial Public Class JMENU1
                 pt.J07036FS8()
             Catch ex As Exception
                 Call JMsgBox("準備処理　様式７－３（６）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -200,6 +201,7 @@ Partial Public Class JMENU1
                 pt.J07041FS8()              '共通対応 修正17
             Catch ex As Exception
                 Call JMsgBox("準備処理　様式７－４（１）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -357,6 +359,7 @@ Partial Public Class JMENU1
                 pt.J07043FS8()              '共通対応 修正17
             Catch ex As Exception
                 Call JMsgBox("準備処理　様式７－４（３）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -468,6 +471,7 @@ Partial Public Class JMENU1
                 pt.J07045FS8()              '共通対応 修正17
             Catch ex As Exception
                 Call JMsgBox("準備処理　様式７－４（５）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -578,6 +582,7 @@ Partial Public Class JMENU1
                 pt.J07046FS8()              '共通対応 修正17
             Catch ex As Exception
                 Call JMsgBox("準備処理　様式７－４（６）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try

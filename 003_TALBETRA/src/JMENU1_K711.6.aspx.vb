@@ -45,7 +45,7 @@ Partial Public Class JMENU1_K711
             pt.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
             pt.gdiv = gdiv
             ' The eight steps run in order. The first failure skips the rest and shows its
-            ' message, and the print or CSV branch below still runs. Finally closes pt on success
+            ' message, and the print or CSV branch below is skipped. Finally closes pt on success
             ' or failure.
             Try
                 ' Only S1 to S4 take Mn.複保F. S5 to S8 take just the form code.
@@ -59,6 +59,7 @@ Partial Public Class JMENU1_K711
                 pt.J070112FS8("7112")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－１（１－２）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -176,6 +177,7 @@ Partial Public Class JMENU1_K711
                 pt.J070112FS8("7113")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－１（１－３）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -278,6 +280,7 @@ Partial Public Class JMENU1_K711
                 pt.J070112FS8("7114")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－１（１－４）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -382,6 +385,7 @@ Partial Public Class JMENU1_K711
                 pt.J070112FS8("7115")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－１（１－５）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -488,6 +492,7 @@ Partial Public Class JMENU1_K711
             Catch ex As Exception
                 ' The error text names (1-6), while the PDF below is the shared 附表 file.
                 JMsgBox("準備処理　様式７－１（１－６）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try

@@ -87,6 +87,7 @@ Partial Public Class JMENU1_K721
                 pt.J070211FS8("7211")
             Catch ex As Exception
                 Call JMsgBox("準備処理　様式７－２（１－１）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -160,6 +161,7 @@ Partial Public Class JMENU1_K721
                 pt.J070211FS8("7211Z")
             Catch ex As Exception
                 Call JMsgBox("準備処理　様式７－２（１－１）附表続紙", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -250,6 +252,7 @@ Partial Public Class JMENU1_K721
                 pt.J070211FS8("7212")
             Catch ex As Exception
                 Call JMsgBox("準備処理　様式７－２（１－２）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -309,6 +312,7 @@ Partial Public Class JMENU1_K721
                 pt.J070211FS8("7212Z")
             Catch ex As Exception
                 Call JMsgBox("準備処理　様式７－２（１－２）附表続紙", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -398,6 +402,7 @@ Partial Public Class JMENU1_K721
                 pt.J070211FS8("7213")
             Catch ex As Exception
                 Call JMsgBox("準備処理　様式７－２（１－３）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -455,6 +460,7 @@ Partial Public Class JMENU1_K721
                 pt.J070211FS8("7213Z")
             Catch ex As Exception
                 Call JMsgBox("準備処理　様式７－２（１－３）附表続紙", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try

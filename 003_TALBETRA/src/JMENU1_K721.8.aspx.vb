@@ -116,9 +116,10 @@ Partial Public Class JMENU1_K721
                 pt.J070211FS7("7214")
                 pt.J070211FS8("7214")
             Catch ex As Exception
-                ' The error is shown but not rethrown, so the print and CSV steps below still run
-                ' after a failed preparation.
+                ' The error is shown and the handler ends, so the print and CSV steps below do not
+                ' run after a failed preparation.
                 Call JMsgBox("準備処理　様式７－２（１－４）附表", ex.Message)
+                Exit Sub
             Finally
                 ' Closing in Finally releases pt whether or not a step threw.
                 pt.Close()
@@ -196,9 +197,10 @@ Partial Public Class JMENU1_K721
                 pt.J070211FS7("7214Z")
                 pt.J070211FS8("7214Z")
             Catch ex As Exception
-                ' As in the attached sheet, a failure here is reported and the steps below still
-                ' run.
+                ' As in the attached sheet, a failure here is reported and the steps below are
+                ' skipped.
                 Call JMsgBox("準備処理　様式７－２（１－４）附表続紙", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -319,6 +321,7 @@ Partial Public Class JMENU1_K721
                 pt.J070211FS8("7215")
             Catch ex As Exception
                 Call JMsgBox("準備処理　様式７－２（１－５）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -393,6 +396,7 @@ Partial Public Class JMENU1_K721
                 pt.J070211FS8("7215Z")
             Catch ex As Exception
                 Call JMsgBox("準備処理　様式７－２（１－５）附表続紙", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -512,6 +516,7 @@ Partial Public Class JMENU1_K721
                 pt.J070211FS8("7216")
             Catch ex As Exception
                 Call JMsgBox("準備処理　様式７－２（１－６）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try

@@ -66,9 +66,10 @@ Partial Public Class JMENU1_K721
 
 
             Catch ex As Exception
-                ' The exception is shown and swallowed here, so the print and CSV branches below
-                ' still run after a failed preparation.
+                ' The exception is shown and the handler ends, so the print and CSV branches below
+                ' do not run after a failed preparation.
                 JMsgBox("準備処理　様式７－２（１－６）附表続紙", ex.Message)
+                Exit Sub
             Finally
                 ' pt is closed whether or not one of the preparation calls threw.
                 pt.Close()
@@ -202,6 +203,7 @@ Partial Public Class JMENU1_K721
 
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－２（１－７）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -281,6 +283,7 @@ Partial Public Class JMENU1_K721
 
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－２（１－７）附表続紙", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -402,6 +405,7 @@ Partial Public Class JMENU1_K721
 
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－２（１－８）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -478,6 +482,7 @@ Partial Public Class JMENU1_K721
 
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－２（１－８）附表続紙", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try

@@ -64,6 +64,7 @@ Partial Public Class JMENU1_K722
                 pt.J070221FS8("7222")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－２（２－２）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -74,8 +75,8 @@ Partial Public Class JMENU1_K722
             ' main form use adjacent numbers, with the annex first.
             Call PriSelSet(60)
             Call Window_Open("JPRINT.aspx?P=J", "様式７－２（２－２）附表印刷")
-            ' Print status is recorded, logged and refreshed on every print request, whether or
-            ' not the preparation above succeeded.
+            ' Print status is recorded, logged and refreshed on every print request whose
+            ' preparation above succeeded.
             Call jan.JS印(gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, Mn.複保F, StHcd組, 887)
             ' gﾈﾝﾄﾞ is passed for both date arguments of the log entry.
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "印刷処理　様式７－２（２－２）附表", "")
@@ -186,6 +187,7 @@ Partial Public Class JMENU1_K722
                 pt.J070221FS8("7223")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－２（２－３）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -298,6 +300,7 @@ Partial Public Class JMENU1_K722
                 pt.J070221FS8("7224")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－２（２－４）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -409,6 +412,7 @@ Partial Public Class JMENU1_K722
                 pt.J070221FS8("7225")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－２（２－５）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -520,6 +524,7 @@ Partial Public Class JMENU1_K722
                 pt.J070221FS8("7226")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－２（２－６）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try

@@ -91,7 +91,7 @@ Partial Public Class JMENU1_K722
             pt.gdiv = gdiv
 
             ' A failure in any FS step is shown through JMsgBox and skips the remaining steps. It
-            ' does not stop the print or CSV branch below. Finally closes pt on every path,
+            ' also skips the print or CSV branch below. Finally closes pt on every path,
             ' including after an error.
             Try
                 ' FS1 to FS4 take Mn.複保F and the form code. FS5 to FS8 take only the form code.
@@ -105,6 +105,7 @@ Partial Public Class JMENU1_K722
                 pt.J070221FS8("7227")
             Catch ex As Exception
                 Call JMsgBox("準備処理　様式７－２（２－７）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -212,6 +213,7 @@ Partial Public Class JMENU1_K722
                 pt.J070221FS8("7228")
             Catch ex As Exception
                 Call JMsgBox("準備処理　様式７－２（２－８）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -314,6 +316,7 @@ Partial Public Class JMENU1_K722
                 pt.J070221FS8("7229")
             Catch ex As Exception
                 Call JMsgBox("準備処理　様式７－２（２－９）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -418,6 +421,7 @@ Partial Public Class JMENU1_K722
                 pt.J070221FS8("722A")
             Catch ex As Exception
                 Call JMsgBox("準備処理　様式７－２（２－１０）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try

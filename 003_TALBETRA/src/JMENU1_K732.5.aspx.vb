@@ -463,7 +463,7 @@ Partial Public Class JMENU1_K732
             pt.Open()
             pt.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ : pt.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ : pt.gﾈﾝｹﾞﾂ = gﾈﾝｹﾞﾂ : pt.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ : pt.gdiv = gdiv
             ' The eight pt steps run in order. An exception stops the remaining steps and is shown
-            ' in JMsgBox, and the print or CSV step below still runs. pt is closed either way.
+            ' in JMsgBox, and the print or CSV step below is skipped. pt is closed either way.
             Try
                 pt.J070321FS1(Mn.複保F, "7321")
                 pt.J070321FS2(Mn.複保F, "7321")
@@ -475,6 +475,7 @@ Partial Public Class JMENU1_K732
                 pt.J070321FS8("7321")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－３（２－１）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try

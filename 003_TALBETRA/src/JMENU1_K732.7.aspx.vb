@@ -106,6 +106,7 @@ Partial Public Class JMENU1_K732
                 pt.J070321FS8("7327")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－３（２－７）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -202,6 +203,7 @@ Partial Public Class JMENU1_K732
                 pt.J070321FS8("7328")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－３（２－８）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -298,6 +300,7 @@ Partial Public Class JMENU1_K732
                 pt.J070321FS8("7329")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－３（２－９）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -394,6 +397,7 @@ Partial Public Class JMENU1_K732
                 pt.J070321FS8("732A")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－３（２－１０）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try

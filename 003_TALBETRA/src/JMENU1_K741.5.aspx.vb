@@ -668,7 +668,7 @@ Partial Public Class JMENU1_K741
         End If
         ' The eight preparation steps run for both print and CSV. If one throws, the rest are
         ' skipped and the message is shown, and pt is closed in every case. The print or CSV below
-        ' still runs afterwards.
+        ' is then skipped too.
         If 処理4.Checked = True Or 処理5.Checked = True Then
             pt.Open()
             pt.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
@@ -687,6 +687,7 @@ Partial Public Class JMENU1_K741
                 pt.J070411FS8("7411")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－４（１－１）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try

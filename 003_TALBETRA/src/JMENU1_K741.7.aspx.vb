@@ -103,6 +103,7 @@ Partial Public Class JMENU1_K741
                 pt.J070411FS8("7417")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－４（１－７）附表", ex.Message)
+                Exit Sub
             Finally
                 ' Closes pt whether or not a step threw.
                 pt.Close()
@@ -203,6 +204,7 @@ Partial Public Class JMENU1_K741
                 pt.J070411FS8("7418")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－４（１－８）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -300,6 +302,7 @@ Partial Public Class JMENU1_K741
                 pt.J070411FS8("7419")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－４（１－９）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -397,6 +400,7 @@ Partial Public Class JMENU1_K741
                 pt.J070411FS8("741A")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－４（１－１０）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
