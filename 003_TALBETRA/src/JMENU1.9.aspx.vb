@@ -42,9 +42,10 @@ Partial Public Class JMENU1
 
 
     Protected Sub HCD_TextChanged(sender As Object, e As EventArgs) Handles HCD.TextChanged
-        ' A non-numeric entry is replaced by the previous insurer number, so the value stored
-        ' below is always numeric. The field only holds what was loaded for the current request.
-        If IsNumeric(HCD.Text) = False Then
+        ' A non-numeric entry, or a number beyond the Integer range, is replaced by the previous
+        ' insurer number, so the value stored below is always a valid number. The field only holds
+        ' what was loaded for the current request.
+        If IsNumeric(HCD.Text) = False OrElse Math.Round(CDbl(HCD.Text)) > Integer.MaxValue OrElse Math.Round(CDbl(HCD.Text)) < Integer.MinValue Then
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
         End If
         gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = HCD.Text

@@ -6,9 +6,9 @@ Partial Public Class JMENU1_K721
     Private Const StHcd組 As Integer = 300 '請求書交付年月の帳票出力用FLG
 
     Protected Sub HCD_TextChanged(sender As Object, e As EventArgs) Handles HCD.TextChanged
-        ' Text that is not numeric is replaced by the last accepted insurer number, so the lookup
-        ' below never runs on bad input.
-        If Not IsNumeric(HCD.Text) Then
+        ' Text that is not numeric, or a number beyond the Integer range, is replaced by the last
+        ' accepted insurer number, so the lookup below never runs on bad input.
+        If Not IsNumeric(HCD.Text) OrElse Math.Round(CDbl(HCD.Text)) > Integer.MaxValue OrElse Math.Round(CDbl(HCD.Text)) < Integer.MinValue Then
             HCD.Text = CStr(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ)
         End If
         ' CInt rounds numeric text with a fraction to the nearest even integer, e.g. "12.5" gives

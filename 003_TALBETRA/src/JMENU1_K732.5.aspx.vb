@@ -413,9 +413,9 @@ Partial Public Class JMENU1_K732
 
 #Region " テキストボックス チェンジイベント "
     Protected Sub HCD_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HCD.TextChanged
-        ' Non-numeric input falls back to the current insurer number, so the assignment below
-        ' always gets numeric text.
-        If IsNumeric(HCD.Text) = False Then
+        ' Non-numeric input, or a number beyond the Integer range, falls back to the current
+        ' insurer number, so the assignment below always gets a valid number.
+        If IsNumeric(HCD.Text) = False OrElse Math.Round(CDbl(HCD.Text)) > Integer.MaxValue OrElse Math.Round(CDbl(HCD.Text)) < Integer.MinValue Then
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
         End If
         gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = HCD.Text

@@ -612,9 +612,9 @@ Partial Public Class JMENU1_K741
 
     Protected Sub HCD_TextChanged(sender As Object, e As EventArgs) Handles HCD.TextChanged
 
-        ' Non-numeric input is replaced by the current insurer number, so the assignments below
-        ' never receive plain text.
-        If IsNumeric(HCD.Text) = False Then
+        ' Non-numeric input, or a number beyond the Integer range, is replaced by the current
+        ' insurer number, so the assignments below never receive plain text or an overflow.
+        If IsNumeric(HCD.Text) = False OrElse Math.Round(CDbl(HCD.Text)) > Integer.MaxValue OrElse Math.Round(CDbl(HCD.Text)) < Integer.MinValue Then
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
         End If
         gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = HCD.Text
