@@ -377,14 +377,14 @@ Partial Public Class JMENU1
         End If
 
         '  選択  Ｆ
+        ' Sizes the array once to upper bound 選択数 (253), keeping the values it holds; index 0 is
+        ' unused. SEL_001 maps to 選択F(1), and SEL_253 to 選択F(253).
+        ReDim Preserve Mn.選択F(選択数)
         For i As Integer = 1 To 選択数
-            ' Grows the array one slot per pass, so after the loop the upper bound is 選択数 (253)
-            ' and index 0 is unused. SEL_001 maps to 選択F(1), and SEL_253 to 選択F(253).
-            ReDim Preserve Mn.選択F(i)
-            ' Slots whose SEL_ control is not found are skipped. A newly grown slot starts at 0,
-            ' so a gap in the numbering reads as unticked. Page.FindControl searches only the
-            ' page's own naming container, so a checkbox placed inside another naming container is
-            ' not found and also reads as 0.
+            ' Slots whose SEL_ control is not found are skipped and keep their stored value (a
+            ' newly grown slot starts at 0). Page.FindControl searches only the page's own naming
+            ' container, so a checkbox placed inside another naming container is not found and
+            ' also keeps its stored value.
             If (CType(Page.FindControl("SEL_" + i.ToString("000")), System.Web.UI.WebControls.CheckBox)) IsNot Nothing Then
                 ' Stores 1 for ticked and 0 for unticked. The page reading 選択F relies on these two
                 ' values only.

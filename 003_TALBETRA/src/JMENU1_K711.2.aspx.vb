@@ -265,8 +265,8 @@ Partial Public Class JMENU1_K711
             Mn.複保F = 0
         End If
 
+        ReDim Preserve Mn.選択F(選択数)
         For ii = 1 To 選択数
-            ReDim Preserve Mn.選択F(ii)
             If CType(Me.Page.FindControl("SEL_" & ii.ToString("000")), CheckBox) IsNot Nothing Then
                 Mn.選択F(ii) = IIf(CType(Me.Page.FindControl("SEL_" & ii.ToString("000")), CheckBox).Checked = True, 1, 0)
             End If

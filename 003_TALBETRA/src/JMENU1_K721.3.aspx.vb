@@ -389,10 +389,10 @@ Partial Public Class JMENU1_K721
             Mn.複保F = 0
         End If
 
+        ' Keeps the array at 253 entries even if the session copy was shorter; flags for
+        ' checkboxes that are not found keep their old value.
+        ReDim Preserve Mn.選択F(選択数)
         For i = 1 To 選択数
-            ' Keeps the array at 253 entries even if the session copy was shorter; flags for
-            ' checkboxes that are not found keep their old value.
-            ReDim Preserve Mn.選択F(i)
             If CType(Me.Page.FindControl("SEL_" & i.ToString("000")), CheckBox) IsNot Nothing Then
                 Mn.選択F(i) = IIf(CType(Me.Page.FindControl("SEL_" & i.ToString("000")), CheckBox).Checked = True, 1, 0)
             End If

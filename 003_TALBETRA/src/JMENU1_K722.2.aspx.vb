@@ -392,8 +392,8 @@ Partial Public Class JMENU1_K722
 
         ' Grows the array to 0..253 and keeps the values it already holds. A SEL_ box that is
         ' missing from the page keeps its stored value.
+        ReDim Preserve Mn.選択F(選択数)
         For ii As Integer = 1 To 選択数
-            ReDim Preserve Mn.選択F(ii)
             If CType(Me.Page.FindControl("SEL_" & ii.ToString("000")), CheckBox) IsNot Nothing Then
                 Mn.選択F(ii) = CType(IIf(CType(Me.Page.FindControl("SEL_" & ii.ToString("000")), CheckBox).Checked = True, 1, 0), Integer)
             End If

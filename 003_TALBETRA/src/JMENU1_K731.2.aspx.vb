@@ -347,10 +347,10 @@ Partial Public Class JMENU1_K731
             Mn.複保F = 0
         End If
 
-        ' ReDim keeps the array at 253 slots even if the copy in session is smaller. A slot whose
-        ' SEL_nnn control is missing keeps its earlier value.
+        ' ReDim Preserve, once before the loop, keeps the array at 253 slots even if the copy in
+        ' session is smaller. A slot whose SEL_nnn control is missing keeps its earlier value.
+        ReDim Preserve Mn.選択F(選択数)
         For J As Integer = 1 To 選択数
-            ReDim Preserve Mn.選択F(J)
             If CType(Me.Page.FindControl("SEL_" & J.ToString("000")), CheckBox) IsNot Nothing Then
                 Mn.選択F(J) = IIf(CType(Me.Page.FindControl("SEL_" & J.ToString("000")), CheckBox).Checked = True, 1, 0)
             End If
