@@ -32,6 +32,7 @@ Partial Public Class JMENU2_K731
         受領年度 = gﾈﾝﾄﾞ.ToString("yyyy/MM/dd")
         都道府県番号 = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString()
         保険者番号 = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString()
+        CSV.Value = System.IO.Path.GetFileName(CSV.Value)
 
         Dim WorkPath As String = System.Configuration.ConfigurationManager.AppSettings("WorkPath")
 
