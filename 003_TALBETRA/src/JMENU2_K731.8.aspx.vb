@@ -242,7 +242,7 @@ Partial Public Class JMENU2_K731
 
             dr = Odb.ExecuteSql2(strSQL, -1)
 
-            If dr.HasRows Then
+            If dr.Read() Then
                 If Not IsDBNull(dr("TALBETRA_YM")) Then
                     wLock = dr("TALBETRA_YM") & "/01/01"
                 Else
@@ -267,7 +267,9 @@ Partial Public Class JMENU2_K731
             Session("Param") = pm
 
         Catch ex As Exception
-
+            wRet = 1
+            pm.gLock = 1
+            Session("Param") = pm
         Finally
             If dr IsNot Nothing Then
                 dr.Dispose()

@@ -258,7 +258,7 @@ Partial Public Class JMENU2_K732
             KLsql = KLsql & ";"
 
             obdr = ODBC.ExecuteSql2(KLsql, -1)
-            If obdr.HasRows Then
+            If obdr.Read() Then
                 If obdr.Item("TALBETRA_YM") IsNot DBNull.Value Then
                     ' "/01/01" is appended to the stored value before parsing. If the result is
                     ' not a valid date, the lock is treated as off.
@@ -283,11 +283,13 @@ Partial Public Class JMENU2_K732
                 iRet = 0
                 pm.gLock = 0
             End If
-            ' The session copy of pm is updated only when the query succeeds. On any exception the
-            ' empty Catch leaves it as it was and the function returns 0.
+            ' On any exception the Catch stores the year as locked and the function returns 1.
             Session("Param") = pm
 
         Catch ex As Exception
+            iRet = 1
+            pm.gLock = 1
+            Session("Param") = pm
         Finally
             If obdr IsNot Nothing Then obdr.Dispose()
             ODBC.Dispose()
