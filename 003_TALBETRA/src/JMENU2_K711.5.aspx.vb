@@ -205,9 +205,10 @@ Partial Public Class JMENU2_K711
     End Sub
 
     Protected Sub HCD_TextChanged(sender As Object, e As EventArgs) Handles HCD.TextChanged
-        ' Non-numeric input is dropped and the previous insurer number restored. Numeric input
-        ' becomes the new number in both the page and the session parameters.
-        If IsNumeric(HCD.Text) = False Then HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
+        ' Non-numeric input, or a number beyond the Integer range, is dropped and the previous
+        ' insurer number restored. Other numeric input becomes the new number in both the page
+        ' and the session parameters.
+        If IsNumeric(HCD.Text) = False OrElse CDbl(HCD.Text) > Integer.MaxValue OrElse CDbl(HCD.Text) < Integer.MinValue Then HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
         gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = HCD.Text
         pm.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = HCD.Text                                         '追加2010/08/09
         Session("Param") = pm

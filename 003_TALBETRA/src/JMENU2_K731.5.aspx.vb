@@ -289,9 +289,9 @@ Partial Public Class JMENU2_K731
     ''' Handles a new insurer code and refreshes everything that depends on it.
     ''' </summary>
     Protected Sub HCD_TextChanged(sender As Object, e As EventArgs) Handles HCD.TextChanged
-        ' Non-numeric input falls back to the previously stored insurer number instead of being
-        ' kept.
-        If IsNumeric(HCD.Text) = False Then
+        ' Non-numeric input, or a number beyond the Integer range, falls back to the previously
+        ' stored insurer number instead of being kept.
+        If IsNumeric(HCD.Text) = False OrElse CDbl(HCD.Text) > Integer.MaxValue OrElse CDbl(HCD.Text) < Integer.MinValue Then
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
         End If
         gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = HCD.Text
