@@ -398,6 +398,7 @@ Partial Public Class JMENU2_K711
                 pt.J070112FS8("7112")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－１（１－２）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -507,6 +508,7 @@ Partial Public Class JMENU2_K711
                 pt.J070112FS8("7113")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－１（１－３）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try

@@ -215,6 +215,7 @@ Partial Public Class JMENU2_K711
 
             Catch oExcept As Exception
                 JMsgBox("準備処理　様式７－１（１－５）附表", oExcept.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -338,6 +339,7 @@ Partial Public Class JMENU2_K711
 
             Catch oExcept As Exception
                 JMsgBox("準備処理　様式７－１（１－６）附表", oExcept.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -462,6 +464,7 @@ Partial Public Class JMENU2_K711
 
             Catch oExcept As Exception
                 JMsgBox("準備処理　様式７－１（１－７）附表", oExcept.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -585,6 +588,7 @@ Partial Public Class JMENU2_K711
 
             Catch oExcept As Exception
                 JMsgBox("準備処理　様式７－１（１－８）附表", oExcept.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try

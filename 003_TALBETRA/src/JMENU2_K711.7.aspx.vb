@@ -86,6 +86,7 @@ Partial Public Class JMENU2_K711
                 Call pt.J070112FS8("7119")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－１（１－９）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -187,6 +188,7 @@ Partial Public Class JMENU2_K711
                 Call pt.J070112FS8("711A")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－１（１－１０）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try

@@ -50,8 +50,8 @@ Partial Public Class JMENU2_K721
             pt.gﾈﾝｹﾞﾂ = gﾈﾝｹﾞﾂ
             pt.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
             pt.gdiv = gdiv
-            ' An exception from any S call is shown through JMsgBox and not rethrown, so the print
-            ' and CSV steps below still run. Finally closes pt on every path.
+            ' An exception from any S call is shown through JMsgBox and ends the handler, so the
+            ' print and CSV steps below do not run. Finally closes pt on every path.
             Try
                 ' S1 to S4 take Mn.複保F; S5 to S8 take only the sheet code.
                 pt.J070211FS1(Mn.複保F, "7216")
@@ -66,6 +66,7 @@ Partial Public Class JMENU2_K721
 
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－２（１－６）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -148,6 +149,7 @@ Partial Public Class JMENU2_K721
 
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－２（１－６）附表続紙", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -272,6 +274,7 @@ Partial Public Class JMENU2_K721
 
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－２（１－７）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -349,6 +352,7 @@ Partial Public Class JMENU2_K721
 
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－２（１－７）附表続紙", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -470,6 +474,7 @@ Partial Public Class JMENU2_K721
 
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－２（１－８）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -542,6 +547,7 @@ Partial Public Class JMENU2_K721
 
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－２（１－８）附表続紙", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try

@@ -91,6 +91,7 @@ Partial Public Class JMENU2_K721
                 pt.J070211FS8("7213Z")
             Catch exception As Exception
                 JMsgBox("準備処理　様式７－２（１－３）附表続紙", exception.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -250,6 +251,7 @@ Partial Public Class JMENU2_K721
                 pt.J070211FS8("7214")
             Catch exception As Exception
                 JMsgBox("準備処理　様式７－２（１－４）附表", exception.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -338,6 +340,7 @@ Partial Public Class JMENU2_K721
                 pt.J070211FS8("7214Z")
             Catch exception As Exception
                 JMsgBox("準備処理　様式７－２（１－４）附表続紙", exception.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -484,6 +487,7 @@ Partial Public Class JMENU2_K721
                 pt.J070211FS8("7215")
             Catch exception As Exception
                 JMsgBox("準備処理　様式７－２（１－５）附表", exception.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -571,6 +575,7 @@ Partial Public Class JMENU2_K721
                 pt.J070211FS8("7215Z")
             Catch exception As Exception
                 JMsgBox("準備処理　様式７－２（１－５）附表続紙", exception.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try

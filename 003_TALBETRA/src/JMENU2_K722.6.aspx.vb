@@ -222,6 +222,7 @@ Partial Public Class JMENU2_K722
                 pt.J070221FS8("7225")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－２（２－５）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -347,6 +348,7 @@ Partial Public Class JMENU2_K722
                 pt.J070221FS8("7226")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－２（２－６）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -472,6 +474,7 @@ Partial Public Class JMENU2_K722
                 pt.J070221FS8("7227")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－２（２－７）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -597,6 +600,7 @@ Partial Public Class JMENU2_K722
                 pt.J070221FS8("7228")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－２（２－８）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try

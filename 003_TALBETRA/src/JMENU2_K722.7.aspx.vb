@@ -214,6 +214,7 @@ Partial Public Class JMENU2_K722
                 Call pt.J070221FS8("722A")
             Catch ex As Exception
                 Call JMsgBox("準備処理　様式７－２（２－１０）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try

@@ -476,6 +476,7 @@ Partial Public Class JMENU2_K731
                 pt.J070311FS8("7312")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－３（１－２）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -572,6 +573,7 @@ Partial Public Class JMENU2_K731
                 pt.J070311FS8("7313")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－３（１－３）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try

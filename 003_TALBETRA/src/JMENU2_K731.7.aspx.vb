@@ -97,6 +97,7 @@ Partial Public Class JMENU2_K731
                 pt.J070311FS8("7319")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－３（１－９）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -212,6 +213,7 @@ Partial Public Class JMENU2_K731
                 pt.J070311FS8("731A")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－３（１－１０）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try

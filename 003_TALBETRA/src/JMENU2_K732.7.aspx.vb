@@ -119,6 +119,7 @@ Partial Public Class JMENU2_K732
                 pt.J070321FS8("7329")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－３（２－９）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -252,6 +253,7 @@ Partial Public Class JMENU2_K732
                 pt.J070321FS8("732A")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－３（２－１０）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try

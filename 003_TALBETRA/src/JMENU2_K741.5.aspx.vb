@@ -369,7 +369,7 @@ Partial Public Class JMENU2_K741
             pt.gdiv = gdiv
             ' Steps S1 to S8 run in this order. An exception stops the remaining steps and is
             ' shown as a message, and Finally closes pt on both paths. The print and CSV blocks
-            ' below still run afterwards.
+            ' below then do not run.
             Try
                 pt.J070411FS1(Mn.複保F, "7411")
                 pt.J070411FS2(Mn.複保F, "7411")
@@ -382,6 +382,7 @@ Partial Public Class JMENU2_K741
             Catch ex As Exception       '例外が発生した時
 
                 JMsgBox("準備処理　様式７－４（１－１）附表", ex.Message)
+                Exit Sub
 
             Finally
                 pt.Close()
@@ -501,6 +502,7 @@ Partial Public Class JMENU2_K741
             Catch ex As Exception       '例外が発生した時
 
                 JMsgBox("準備処理　様式７－４（１－２）附表", ex.Message)
+                Exit Sub
 
             Finally
                 pt.Close()
@@ -608,6 +610,7 @@ Partial Public Class JMENU2_K741
             Catch ex As Exception       '例外が発生した時
 
                 JMsgBox("準備処理　様式７－４（１－３）附表", ex.Message)
+                Exit Sub
 
             Finally
                 pt.Close()
