@@ -237,6 +237,7 @@ Partial Public Class JMENU2_K711
             ' opens, showing what was last prepared.
             If gLock = 0 Then
                 mae.Open()
+                Try
                 ' The 7-1 attached sheets are prepared once for each of sn 1 to 60, then once more
                 ' with sn 0 for JISY08KF712. The kou updates below run only after mae is closed.
                 For sn = 1 To 60
@@ -244,15 +245,20 @@ Partial Public Class JMENU2_K711
                 Next
                 Call mae.JIS前07("JISY08KF712", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ,
                0, "7111", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
 
                 kou.J070111F更1(0, "7111")
                 kou.J070111F更2(0, "7111")
+                Finally
                 kou.Close()
+                End Try
             End If
             ' Response.Redirect ends the response here, so the print, CSV and PDF steps below
             ' never run when entry mode is checked.
@@ -320,15 +326,21 @@ Partial Public Class JMENU2_K711
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 Call mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7111", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
 
                 kou.J070111更(0, "7111")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070111画.aspx")
         End If
@@ -361,19 +373,25 @@ Partial Public Class JMENU2_K711
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 For sn = 1 To 60
                     Call mae.JIS前07("JISY08KF711", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, sn, "7112", Mn.複保F, StHcd組, 887)
                 Next
                 Call mae.JIS前07("JISY08KF712", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7112", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
 
                 kou.J070112F更1(0, "7112")
                 kou.J070112F更2(0, "7112")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070112F画.aspx")
         End If
@@ -428,15 +446,21 @@ Partial Public Class JMENU2_K711
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 Call mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7112", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
 
                 kou.J070112更(0, "7112")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070112画.aspx")
         End If
@@ -471,19 +495,25 @@ Partial Public Class JMENU2_K711
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 For sn = 1 To 60
                     Call mae.JIS前07("JISY08KF711", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, sn, "7113", Mn.複保F, StHcd組, 887)
                 Next
                 Call mae.JIS前07("JISY08KF712", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7113", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
 
                 kou.J070112F更1(0, "7113")
                 kou.J070112F更2(0, "7113")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070112F画.aspx")
         End If
@@ -543,15 +573,21 @@ Partial Public Class JMENU2_K711
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 Call mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7113", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
 
                 kou.J070112更(0, "7113")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070112画.aspx")
         End If

@@ -17,6 +17,7 @@ Partial Public Class JMENU2_K711
             ' opens the screen over whatever data already exists.
             If gLock = 0 Then
                 mae.Open()
+                Try
                 ' Do...Loop Until runs the body before testing, so JISY08KF711 is called once for
                 ' each s from 1 to 60, which is 60 calls. The single JISY08KF712 call after it
                 ' then passes 0 in that position.
@@ -25,18 +26,23 @@ Partial Public Class JMENU2_K711
                     s = s + 1
                 Loop Until s > 60
                 mae.JIS前07("JISY08KF712", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7114", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 ' mae is closed before kou is opened, so the two are never open at the same time.
                 ' kou reads its keys from its own fields, so they are set before the J070112F更
                 ' calls.
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070112F更1(0, "7114")
                 kou.J070112F更2(0, "7114")
+                Finally
                 kou.Close()
+                End Try
             End If
 
             ' Response.Redirect with only a URL ends the response here, so none of the print, CSV
@@ -121,17 +127,23 @@ Partial Public Class JMENU2_K711
 
             If gLock = 0 Then
                 mae.Open()
+                Try
                 ' The main form makes one JISY08K7 call with 0 in place of the 1 to 60 range that
                 ' the 附表 handlers use.
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7114", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070112更(0, "7114")
+                Finally
                 kou.Close()
+                End Try
             End If
 
             Response.Redirect("J070112画.aspx")
@@ -171,20 +183,26 @@ Partial Public Class JMENU2_K711
 
             If gLock = 0 Then
                 mae.Open()
+                Try
                 s = 1 : Do
                     mae.JIS前07("JISY08KF711", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, "7115", Mn.複保F, StHcd組, 887)
                     s = s + 1
                 Loop Until s > 60
                 mae.JIS前07("JISY08KF712", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7115", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070112F更1(0, "7115")
                 kou.J070112F更2(0, "7115")
+                Finally
                 kou.Close()
+                End Try
             End If
 
             Response.Redirect("J070112F画.aspx")
@@ -250,15 +268,21 @@ Partial Public Class JMENU2_K711
 
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7115", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070112更(0, "7115")
+                Finally
                 kou.Close()
+                End Try
             End If
 
             Response.Redirect("J070112画.aspx")
@@ -297,20 +321,26 @@ Partial Public Class JMENU2_K711
 
             If gLock = 0 Then
                 mae.Open()
+                Try
                 s = 1 : Do
                     mae.JIS前07("JISY08KF711", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, "7116", Mn.複保F, StHcd組, 887)
                     s = s + 1
                 Loop Until s > 60
                 mae.JIS前07("JISY08KF712", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7116", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070112F更1(0, "7116")
                 kou.J070112F更2(0, "7116")
+                Finally
                 kou.Close()
+                End Try
             End If
 
             Response.Redirect("J070112F画.aspx")
@@ -375,15 +405,21 @@ Partial Public Class JMENU2_K711
 
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7116", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070112更(0, "7116")
+                Finally
                 kou.Close()
+                End Try
             End If
 
             Response.Redirect("J070112画.aspx")
@@ -422,20 +458,26 @@ Partial Public Class JMENU2_K711
 
             If gLock = 0 Then
                 mae.Open()
+                Try
                 s = 1 : Do
                     mae.JIS前07("JISY08KF711", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, "7117", Mn.複保F, StHcd組, 887)
                     s = s + 1
                 Loop Until s > 60
                 mae.JIS前07("JISY08KF712", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7117", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070112F更1(0, "7117")
                 kou.J070112F更2(0, "7117")
+                Finally
                 kou.Close()
+                End Try
             End If
 
             Response.Redirect("J070112F画.aspx")
@@ -500,15 +542,21 @@ Partial Public Class JMENU2_K711
 
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7117", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070112更(0, "7117")
+                Finally
                 kou.Close()
+                End Try
             End If
 
             Response.Redirect("J070112画.aspx")
@@ -546,20 +594,26 @@ Partial Public Class JMENU2_K711
 
             If gLock = 0 Then
                 mae.Open()
+                Try
                 s = 1 : Do
                     mae.JIS前07("JISY08KF711", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, "7118", Mn.複保F, StHcd組, 887)
                     s = s + 1
                 Loop Until s > 60
                 mae.JIS前07("JISY08KF712", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7118", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070112F更1(0, "7118")
                 kou.J070112F更2(0, "7118")
+                Finally
                 kou.Close()
+                End Try
             End If
 
             Response.Redirect("J070112F画.aspx")

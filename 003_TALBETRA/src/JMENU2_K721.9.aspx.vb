@@ -143,15 +143,19 @@ Partial Public Class JMENU2_K721
         If 処理2.Checked Then
             If gLock = 0 Then
                 mae.Open()
+                Try
 
                 'JISY08K7 （各明細）→実様式７－２(1-3)→実様式７－２(1-3)附表→ 実様式7-2(1-3)附続
                 '各(1-1)(1-2)計データのHEADクリア
                 'JISY08KF501 社会資本に供する公共用財産（実様6)
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7213", Mn.複保F, StHcd組, 887)
 
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
 
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
@@ -159,7 +163,9 @@ Partial Public Class JMENU2_K721
                 ' The base code and its continuation code are passed as a pair, here "7213" with
                 ' "7213Z".
                 kou.J070211更(0, "7213", "7213Z")
+                Finally
                 kou.Close()
+                End Try
             End If
             ' The redirect ends the request, so no later branch runs when 処理2 is checked.
             Response.Redirect("J070211画.aspx")
@@ -208,15 +214,19 @@ Partial Public Class JMENU2_K721
         If 処理2.Checked Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 For i = 1 To 60
 
                     mae.JIS前07("JISY08KF721", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, i, "7214", Mn.複保F, StHcd組, 887)
 
                 Next
                 mae.JIS前07("JISY08KF722", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7214", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
 
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
@@ -224,7 +234,9 @@ Partial Public Class JMENU2_K721
                 kou.J070211F更1(0, "7214")
                 kou.J070211F更2(0, "7214")
                 '処理制御 非資源化資産
+                Finally
                 kou.Close()
+                End Try
             End If
             ' The redirect ends the request, so no later branch runs when 処理2 is checked.
             Response.Redirect("J070211F画.aspx")
@@ -296,16 +308,20 @@ Partial Public Class JMENU2_K721
         If 処理2.Checked Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 For i = 1 To 60
 
                     mae.JIS前07("JISY08KF721", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, i, "7214Z", Mn.複保F, StHcd組, 887)
 
                 Next
                 mae.JIS前07("JISY08KF722", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7214Z", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
 
                 kou.Open()
+                Try
 
 
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
@@ -314,7 +330,9 @@ Partial Public Class JMENU2_K721
                 kou.J070211FZ更1(0, "7214Z")
                 kou.J070211FZ更2(0, "7214Z")
                 '処理制御 非資源化資産
+                Finally
                 kou.Close()
+                End Try
             End If
             ' The redirect ends the request, so no later branch runs when 処理2 is checked.
             Response.Redirect("J070211FZ画.aspx")
@@ -385,14 +403,18 @@ Partial Public Class JMENU2_K721
         If 処理2.Checked Then
             If gLock = 0 Then
                 mae.Open()
+                Try
 
                 'JISY08K7 （各明細）→実様式７－２(1-4)→実様式７－２(1-4)附表(Z)→ 実様式7-2（1-4)附続
                 '各(1-1)(1-2)計データのHEADクリア
                 'JISY08KF501 社会資本に供する公共用財産（実様6)
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7214", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
 
 
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
@@ -400,7 +422,9 @@ Partial Public Class JMENU2_K721
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 ' The base code "7214" is passed paired with its continuation code "7214Z".
                 kou.J070211更(0, "7214", "7214Z")
+                Finally
                 kou.Close()
+                End Try
             End If
             ' The redirect ends the request, so no later branch runs when 処理2 is checked.
             Response.Redirect("J070211画.aspx")
@@ -443,16 +467,20 @@ Partial Public Class JMENU2_K721
         If 処理2.Checked Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 For i = 1 To 60
 
                     mae.JIS前07("JISY08KF721", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, i, "7215", Mn.複保F, StHcd組, 887)
 
                 Next
                 mae.JIS前07("JISY08KF722", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7215", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
 
                 kou.Open()
+                Try
 
 
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
@@ -461,7 +489,9 @@ Partial Public Class JMENU2_K721
                 kou.J070211F更1(0, "7215")
                 kou.J070211F更2(0, "7215")
                 '処理制御 資源化資産
+                Finally
                 kou.Close()
+                End Try
             End If
             ' The redirect ends the request, so no later branch runs when 処理2 is checked.
             Response.Redirect("J070211F画.aspx")
@@ -531,16 +561,20 @@ Partial Public Class JMENU2_K721
         If 処理2.Checked Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 For i = 1 To 60
 
                     mae.JIS前07("JISY08KF721", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, i, "7215Z", Mn.複保F, StHcd組, 887)
 
                 Next
                 mae.JIS前07("JISY08KF722", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7215Z", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
 
                 kou.Open()
+                Try
 
 
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
@@ -549,7 +583,9 @@ Partial Public Class JMENU2_K721
                 kou.J070211FZ更1(0, "7215Z")
                 kou.J070211FZ更2(0, "7215Z")
                 '処理制御 非資源化資産
+                Finally
                 kou.Close()
+                End Try
             End If
             ' The redirect ends the request, so no later branch runs when 処理2 is checked.
             Response.Redirect("J070211FZ画.aspx")
@@ -617,14 +653,18 @@ Partial Public Class JMENU2_K721
         If 処理2.Checked Then
             If gLock = 0 Then
                 mae.Open()
+                Try
 
                 'JISY08K7 （各明細）→実様式７－２(1-5)→実様式７－２(1-5)附表(Z)→ 実様式7-2（1-5)附続
                 '各(1-1)(1-2)計データのHEADクリア
                 'JISY08KF501 社会資本に供する公共用財産（実様6)
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7215", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
 
 
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
@@ -632,7 +672,9 @@ Partial Public Class JMENU2_K721
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 ' The base code "7215" is passed paired with its continuation code "7215Z".
                 kou.J070211更(0, "7215", "7215Z")
+                Finally
                 kou.Close()
+                End Try
             End If
             ' The redirect ends the request, so no later branch runs when 処理2 is checked.
             Response.Redirect("J070211画.aspx")

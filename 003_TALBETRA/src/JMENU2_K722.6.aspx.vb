@@ -124,21 +124,27 @@ Partial Public Class JMENU2_K722
         If 処理2.Checked Then
             If gLock = 0 Then
                 mae.Open()
+                Try
 
                 ' A main form is prepared in a single JISY08K7 pass with 0, and is updated by
                 ' J070221更 alone.
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7224", Mn.複保F, StHcd組, 887)
 
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
 
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070221更(0, "7224")
 
+                Finally
                 kou.Close()
+                End Try
             End If
             ' Response.Redirect ends the request, so the branches below run only when 処理2 is not
             ' checked. All main forms share J070221画.aspx.
@@ -178,6 +184,7 @@ Partial Public Class JMENU2_K722
         If 処理2.Checked Then
             If gLock = 0 Then
                 mae.Open()
+                Try
 
                 For q = 1 To 36
 
@@ -187,9 +194,12 @@ Partial Public Class JMENU2_K722
 
                 mae.JIS前07("JISY08KF722", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7225", Mn.複保F, StHcd組, 887)
 
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
 
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
@@ -197,7 +207,9 @@ Partial Public Class JMENU2_K722
                 kou.J070221F更1(0, "7225")
                 kou.J070221F更2(0, "7225")
 
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070221F画.aspx")
         End If
@@ -257,19 +269,25 @@ Partial Public Class JMENU2_K722
         If 処理2.Checked Then
             If gLock = 0 Then
                 mae.Open()
+                Try
 
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7225", Mn.複保F, StHcd組, 887)
 
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
 
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070221更(0, "7225")
 
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070221画.aspx")
         End If
@@ -304,6 +322,7 @@ Partial Public Class JMENU2_K722
         If 処理2.Checked Then
             If gLock = 0 Then
                 mae.Open()
+                Try
 
                 For q = 1 To 36
 
@@ -313,9 +332,12 @@ Partial Public Class JMENU2_K722
 
                 mae.JIS前07("JISY08KF722", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7226", Mn.複保F, StHcd組, 887)
 
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
 
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
@@ -323,7 +345,9 @@ Partial Public Class JMENU2_K722
                 kou.J070221F更1(0, "7226")
                 kou.J070221F更2(0, "7226")
 
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070221F画.aspx")
         End If
@@ -383,19 +407,25 @@ Partial Public Class JMENU2_K722
         If 処理2.Checked Then
             If gLock = 0 Then
                 mae.Open()
+                Try
 
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7226", Mn.複保F, StHcd組, 887)
 
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
 
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070221更(0, "7226")
 
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070221画.aspx")
         End If
@@ -430,6 +460,7 @@ Partial Public Class JMENU2_K722
         If 処理2.Checked Then
             If gLock = 0 Then
                 mae.Open()
+                Try
 
                 For q = 1 To 36
 
@@ -439,9 +470,12 @@ Partial Public Class JMENU2_K722
 
                 mae.JIS前07("JISY08KF722", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7227", Mn.複保F, StHcd組, 887)
 
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
 
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
@@ -449,7 +483,9 @@ Partial Public Class JMENU2_K722
                 kou.J070221F更1(0, "7227")
                 kou.J070221F更2(0, "7227")
 
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070221F画.aspx")
         End If
@@ -509,19 +545,25 @@ Partial Public Class JMENU2_K722
         If 処理2.Checked Then
             If gLock = 0 Then
                 mae.Open()
+                Try
 
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7227", Mn.複保F, StHcd組, 887)
 
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
 
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070221更(0, "7227")
 
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070221画.aspx")
         End If
@@ -556,6 +598,7 @@ Partial Public Class JMENU2_K722
         If 処理2.Checked Then
             If gLock = 0 Then
                 mae.Open()
+                Try
 
                 For q = 1 To 36
 
@@ -565,9 +608,12 @@ Partial Public Class JMENU2_K722
 
                 mae.JIS前07("JISY08KF722", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7228", Mn.複保F, StHcd組, 887)
 
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
 
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
@@ -575,7 +621,9 @@ Partial Public Class JMENU2_K722
                 kou.J070221F更1(0, "7228")
                 kou.J070221F更2(0, "7228")
 
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070221F画.aspx")
         End If

@@ -322,14 +322,18 @@ Partial Public Class JMENU2_K731
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 ' JISY08KF731 is prepared once for each index from 1 to 36, then JISY08KF732 once
                 ' with index 0. mae is closed before kou is opened.
                 For cnt = 1 To 36
                     mae.JIS前07("JISY08KF731", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, cnt, "7311", Mn.複保F, StHcd組, 887)
                 Next
                 mae.JIS前07("JISY08KF732", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7311", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 ' kou gets the year, prefecture and insurer numbers here because its update calls
                 ' take only a flag and the form code.
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
@@ -337,7 +341,9 @@ Partial Public Class JMENU2_K731
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070311F更1(0, "7311")
                 kou.J070311F更2(0, "7311")
+                Finally
                 kou.Close()
+                End Try
             End If
             ' Response.Redirect ends the response here by default, so in entry mode none of the
             ' print, CSV or PDF steps below run. The data is regenerated only while gLock is 0;
@@ -402,19 +408,25 @@ Partial Public Class JMENU2_K731
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
 
                 ' The main form needs a single JISY08K7 preparation with index 0, not the indexed
                 ' loop used for the 附表.
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7311", Mn.複保F, StHcd組, 887)
 
 
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070311更(0, "7311")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070311画.aspx")
         End If
@@ -443,18 +455,24 @@ Partial Public Class JMENU2_K731
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 For cnt = 1 To 36
                     mae.JIS前07("JISY08KF731", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, cnt, "7312", Mn.複保F, StHcd組, 887)
                 Next
                 mae.JIS前07("JISY08KF732", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7312", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070311F更1(0, "7312")
                 kou.J070311F更2(0, "7312")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070311F画.aspx")
         End If
@@ -503,17 +521,23 @@ Partial Public Class JMENU2_K731
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
 
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7312", Mn.複保F, StHcd組, 887)
 
 
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070311更(0, "7312")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070311画.aspx")
         End If
@@ -540,18 +564,24 @@ Partial Public Class JMENU2_K731
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 For cnt = 1 To 36
                     mae.JIS前07("JISY08KF731", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, cnt, "7313", Mn.複保F, StHcd組, 887)
                 Next
                 mae.JIS前07("JISY08KF732", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7313", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070311F更1(0, "7313")
                 kou.J070311F更2(0, "7313")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070311F画.aspx")
         End If
@@ -600,17 +630,23 @@ Partial Public Class JMENU2_K731
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
 
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7313", Mn.複保F, StHcd組, 887)
 
 
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070311更(0, "7313")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070311画.aspx")
         End If

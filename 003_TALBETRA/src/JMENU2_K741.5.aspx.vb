@@ -330,6 +330,7 @@ Partial Public Class JMENU2_K741
             ' Preparation and update only write data while gLock is 0.
             If gLock = 0 Then
                 mae.Open()
+                Try
                 ' The preparation is called once for each index from 1 to 36 with the first key.
                 ' It is then called once more with index 0 for the second key. Forms 7412 and 7413
                 ' repeat the same pair with only the code changed.
@@ -337,9 +338,12 @@ Partial Public Class JMENU2_K741
                     mae.JIS前07("JISY08KF741", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, i, "7411", Mn.複保F, StHcd組, 887) '前処理 
                 Next
                 mae.JIS前07("JISY08KF742", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7411", Mn.複保F, StHcd組, 887) '前処理 
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 ' The update methods take only an index and a code. Year, prefecture and insurer
                 ' number must therefore be copied onto kou after Open and before the calls.
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
@@ -350,7 +354,9 @@ Partial Public Class JMENU2_K741
                 ' code.
                 kou.J070411F更1(0, "7411")
                 kou.J070411F更2(0, "7411")
+                Finally
                 kou.Close()
+                End Try
             End If
             ' Response.Redirect ends the response here, so none of the print, CSV or formula steps
             ' below run in edit mode. The redirect also happens when gLock is 1, which opens the
@@ -419,17 +425,23 @@ Partial Public Class JMENU2_K741
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 ' Plain forms need only one preparation call, with index 0, before the single
                 ' update step.
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7411", Mn.複保F, StHcd組, 887) '前処理 
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070411更(0, "7411")
+                Finally
                 kou.Close()
+                End Try
             End If
             ' As with the annex buttons, this redirect ends the response even when gLock is 1, in
             ' which case no preparation or update has run.
@@ -466,19 +478,25 @@ Partial Public Class JMENU2_K741
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 For i = 1 To 36
                     mae.JIS前07("JISY08KF741", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, i, "7412", Mn.複保F, StHcd組, 887) '前処理 
                 Next
                 mae.JIS前07("JISY08KF742", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7412", Mn.複保F, StHcd組, 887) '前処理 
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070411F更1(0, "7412")
                 kou.J070411F更2(0, "7412")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070411F画.aspx")
         End If
@@ -535,15 +553,21 @@ Partial Public Class JMENU2_K741
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7412", Mn.複保F, StHcd組, 887) '前処理 
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070411更(0, "7412")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070411画.aspx")
         End If
@@ -574,19 +598,25 @@ Partial Public Class JMENU2_K741
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 For i = 1 To 36
                     mae.JIS前07("JISY08KF741", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, i, "7413", Mn.複保F, StHcd組, 887) '前処理 
                 Next
                 mae.JIS前07("JISY08KF742", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7413", Mn.複保F, StHcd組, 887) '前処理 
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070411F更1(0, "7413")
                 kou.J070411F更2(0, "7413")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070411F画.aspx")
         End If
@@ -643,15 +673,21 @@ Partial Public Class JMENU2_K741
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7413", Mn.複保F, StHcd組, 887) '前処理 
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070411更(0, "7413")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070411画.aspx")
         End If
