@@ -93,6 +93,24 @@ Public Class JMenuTests
         Assert.Equal(1, CInt(TestDb.Value("SELECT COUNT(*) FROM 状況F WHERE TCD = 31 AND HCD = 131 AND DIV = 'J'")))
     End Sub
 
+    ''' <summary>K メニュー（様式７－３（１））：印刷で選んだ様式は、複数保険者設定から戻っても選ばれたまま。保険者番号の入力が Integer を超えると元の保険者に戻る</summary>
+    <Fact>
+    Public Sub Kメニュー_印刷の選択と大きすぎる保険者番号()
+        TestDb.Exec("INSERT INTO JISY08K7 (NENDO, TCD, HCD, DIV, KBN) VALUES ('2024/01/01', 31, 131, 0, '7311')")
+        Dim w As WebForm = JMenuDb.Login(0)
+        w.Get("/TALBETRA/JMENU3.aspx")
+        w.Post("保険者処理")
+        w.Post("様07031K")
+        w.Post(Nothing, New Dictionary(Of String, String) From {{"__EVENTTARGET", "処理4"}, {"処理_G", "処理4"}})
+        w.Post("複数保険者設定", New Dictionary(Of String, String) From {{"SEL_081", "on"}})
+        Assert.EndsWith("/TALBETRA/複数選択.aspx", JMenuDb.PagePath(w))
+        w.Get("/TALBETRA/JMENU2_K731.aspx")
+        Assert.Matches("checked", Regex.Match(w.Html, "<input[^>]*name=""SEL_081""[^>]*>").Value)
+        w.Post(Nothing, New Dictionary(Of String, String) From {{"__EVENTTARGET", "HCD"}, {"HCD", "99999999999"}})
+        Assert.EndsWith("/TALBETRA/JMENU2_K731.aspx", JMenuDb.PagePath(w))
+        Assert.Equal("131", w.Value("HCD"))
+    End Sub
+
     <Fact>
     Public Sub ComErr_戻るでログインへ()
         Dim w As New WebForm
