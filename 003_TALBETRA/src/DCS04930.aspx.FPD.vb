@@ -144,7 +144,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")          ' 5.作成年月日
                     ' The division comes from 保険者マスタ for this HCD and is written as a single
                     ' digit.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & READDR.Item("tb1_HCD"))).ToString("0")   ' 6.集約区分
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & READDR.Item("tb1_HCD") & " and TCD=" & READDR.Item("tb1_TCD"))).ToString("0")   ' 6.集約区分
                     ' Reserved field of 84 spaces.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)                        ' 7.予備欄
                     ' The number is padded with spaces until LenB reaches 10. A value whose LenB

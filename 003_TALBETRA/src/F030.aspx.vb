@@ -175,7 +175,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(004, OUTCNT) = DateTime.Today.ToString("yyMMdd")
                     ' Val turns a non-numeric result into 0, so this field always has one digit or
                     ' more.
-                    JISYFDW(005, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD"))).ToString("0")
+                    JISYFDW(005, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD") & " and TCD=" & rs("tb1_TCD"))).ToString("0")
                     ' Field 006 is a filler of 84 spaces.
                     JISYFDW(006, OUTCNT) = New String(" "c, 84)
                     ' Each signed amount takes 13 characters: a sign character ("0" when zero or

@@ -133,7 +133,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' Val turns a non-numeric lookup result into 0, and the field is written as a
                     ' single digit.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader.Item("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader.Item("tb1_HCD") & " and TCD=" & dbReader.Item("tb1_TCD"))).ToString("0")
                     JISYFDW(6, OUTCNT) = StrDup(84, " ")
 
                     ' Each amount becomes a 13-character field: a sign character ("0" for zero or

@@ -435,7 +435,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(02, OUTCNT) = Val(objCmdR("tb1_HCD")).ToString("000")                  '保険者番号
                     JISYFDW(03, OUTCNT) = "03"                                           'レコードID
                     JISYFDW(04, OUTCNT) = DateTime.Today.ToString("yyMMdd")        '作成日時
-                    JISYFDW(05, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & objCmdR("tb1_HCD"))).ToString("0")       '保険者区分
+                    JISYFDW(05, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & objCmdR("tb1_HCD") & " and TCD=" & objCmdR("tb1_TCD"))).ToString("0")       '保険者区分
                     JISYFDW(06, OUTCNT) = Space(84)
                     'ここからデータ項目ワークの作成
                     JISYFDW(47, OUTCNT) = If(LenB(objCmdR("tb1_J0001")) < 10, objCmdR("tb1_J0001") & Space(10 - LenB(objCmdR("tb1_J0001"))), objCmdR("tb1_J0001"))

@@ -212,7 +212,7 @@ Partial Public Class FPDCLASSjH30
             If dr_JISK04.HasRows Then
                 Do Until dr_JISK04.Read = False
                     Dim w20yy As Date = dr_JISK04("tb1_NENDO")
-                    Dim IHCD As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & dr_JISK04("tb1_HCD"))
+                    Dim IHCD As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & dr_JISK04("tb1_HCD") & " and TCD=" & dr_JISK04("tb1_TCD"))
                     ' A lookup result of "0" counts as no old code, so the record falls back to
                     ' tb1_HCD.
                     If IHCD = "0" Then IHCD = ""
@@ -237,7 +237,7 @@ Partial Public Class FPDCLASSjH30
                     ' different bytes here.
                     gyy20 += Date.Today.ToString("yyMMdd")
 
-                    gyy20 += Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr_JISK04("tb1_HCD"))).ToString("0")
+                    gyy20 += Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr_JISK04("tb1_HCD") & " and TCD=" & dr_JISK04("tb1_TCD"))).ToString("0")
                     ' The header is 100 characters: 2 year + 2 prefecture + 3 insurer + "01" + 6
                     ' run date + 1 DIV = 16, plus these 84 spaces.
                     gyy20 += ((New String(" ", 84)))

@@ -78,7 +78,7 @@ Partial Public Class FPDCLASSjH30
             If (rs.HasRows = True) Then
                 Do Until (rs.Read() = False)
                     Dim w_NENDO As Date = rs("tb1_NENDO")
-                    Dim w保険者マスタTCD As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & rs("tb1_HCD"))
+                    Dim w保険者マスタTCD As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & rs("tb1_HCD") & " and TCD=" & rs("tb1_TCD"))
                     If (w保険者マスタTCD = "0") Then
                         w保険者マスタTCD = ""
                     End If
@@ -96,7 +96,7 @@ Partial Public Class FPDCLASSjH30
                     ' changes every record.
                     w += DateTime.Today.ToString("yyMMdd")
                     ' DIV is written as a single digit. A value of 10 or more widens the header.
-                    w += Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD"))).ToString("0")
+                    w += Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD") & " and TCD=" & rs("tb1_TCD"))).ToString("0")
                     w += New String(" ", 84)
                     ' Each amount is a sign character, "0" for zero or more and "-" for negative,
                     ' followed by 12 zero-padded digits of the absolute value. For example, -1234

@@ -148,7 +148,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     ' Val turns an empty or non-numeric lookup result into 0. The "0" format sets
                     ' a minimum of one digit and does not cut, so 12 would be written as "12".
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & objReader("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & objReader("tb1_HCD") & " and TCD=" & objReader("tb1_TCD"))).ToString("0")
 
                     ' Field 6 is a fixed filler of 84 spaces. Fields 7 to 46 and 56 to 76 are not
                     ' written by this method, so on a newly added row they keep their default

@@ -90,7 +90,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(2, OUTCNT) = Val(Myreader("tb1_HCD")).ToString("000")
                     JISYFDW(3, OUTCNT) = "03" '回数
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & Myreader("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & Myreader("tb1_HCD") & " and TCD=" & Myreader("tb1_TCD"))).ToString("0")
 
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
                     JISYFDW(47, OUTCNT) = If(LenB(Myreader("tb1_J0001")) < 10, Myreader("tb1_J0001") & New String(" "c, 10 - LenB(Myreader("tb1_J0001"))), Myreader("tb1_J0001"))

@@ -310,8 +310,8 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(3, OUTCNT) = "10"                                           '帳票種別⇒10:事業年報(13の1の2)
                     ' The run day in six digits, not the fiscal year.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                  'データ作成年月日
-                    ' The lookup key is HCD alone. "0" writes the division as a single digit.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & Jr_1("tb1_HCD"))).ToString("0") '保険者区分 1:都道府県 2:市区町村 3:広域連合 4:国保連合会
+                    ' The lookup key is HCD and TCD. "0" writes the division as a single digit.
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & Jr_1("tb1_HCD") & " and TCD=" & Jr_1("tb1_TCD"))).ToString("0") '保険者区分 1:都道府県 2:市区町村 3:広域連合 4:国保連合会
                     ' 84 spaces of filler.
                     JISYFDW(6, OUTCNT) = Space(84 + 0)   ' ダミー
 

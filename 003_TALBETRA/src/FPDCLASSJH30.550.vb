@@ -202,8 +202,8 @@ Partial Public Class FPDCLASSjH30
                     ' Val turns non-numeric text into 0. A prefecture of 1 gives "01", but a
                     ' three-digit value would widen the record by one.
                     Dim TCD As String = Val(SQLRD("tb1_TCD")).ToString("00")                    '都道府県番号
-                    ' The condition is on HCD alone, without TCD.
-                    Dim ｌd_hcd As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & SQLRD("tb1_HCD")) 'OLDHCD
+                    ' The condition is on HCD and TCD.
+                    Dim ｌd_hcd As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & SQLRD("tb1_HCD") & " and TCD=" & SQLRD("tb1_TCD")) 'OLDHCD
                     ' "0" and "" both mean there is no old code, so the current HCD is used for
                     ' either.
                     If ｌd_hcd = "0" Then
@@ -220,7 +220,7 @@ Partial Public Class FPDCLASSjH30
                     Dim T_DATE As String = Date.Today.ToString("yyMMdd")                    '帳票作成日()
                     ' Written as one character for 0 to 9. A value of 10 or more, or a negative
                     ' one, lengthens every record of this row.
-                    Dim DIV As String = Val(Refer2("保険者マスタ", "DIV", "HCD=" & SQLRD("tb1_HCD"))).ToString("0")        '支部番号
+                    Dim DIV As String = Val(Refer2("保険者マスタ", "DIV", "HCD=" & SQLRD("tb1_HCD") & " and TCD=" & SQLRD("tb1_TCD"))).ToString("0")        '支部番号
                     ' The rate for this NENDO and 区分コード 9 is scaled by 100000000 to a whole count,
                     ' so 0.0123 gives 1230000. Storing it in a String rounds the Double to 15
                     ' significant digits, which turns 1229999.9999999998 into "1230000". Any
@@ -249,7 +249,7 @@ Partial Public Class FPDCLASSjH30
                     '帳票作成日()
                     strLine = strLine & Date.Today.ToString("yyMMdd")
                     '基礎率適用開始年月日（西暦）
-                    strLine = strLine & Val(Refer2("保険者マスタ", "DIV", "HCD=" & SQLRD("tb1_HCD"))).ToString("0")
+                    strLine = strLine & Val(Refer2("保険者マスタ", "DIV", "HCD=" & SQLRD("tb1_HCD") & " and TCD=" & SQLRD("tb1_TCD"))).ToString("0")
                     'ブランク
                     strLine = strLine & New String(" ", 84)
                     '合計_一般被保険者_現年課年度末被保険者

@@ -255,7 +255,7 @@ Partial Public Class FPDCLASSjH30
                     ' When 保険者マスタ holds an OLDHCD other than "0" or empty, that number replaces
                     ' HCD in the output header. The rate lookup, the DIV lookup and the query
                     ' still use HCD.
-                    hcd = Refer("保険者マスタ", "OLDHCD", "HCD=" & dr("tb1_HCD"))
+                    hcd = Refer("保険者マスタ", "OLDHCD", "HCD=" & dr("tb1_HCD") & " and TCD=" & dr("tb1_TCD"))
                     If hcd = "0" Then
                         hcd = ""
                     End If
@@ -273,7 +273,7 @@ Partial Public Class FPDCLASSjH30
                     DD = DateTime.Today.ToString("yyMMdd")
                     ' This writes at least one digit from DIV. Text that Val cannot read gives
                     ' "0". A value of 10 or more prints two digits and widens the header.
-                    TUKA = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD"))).ToString("0")
+                    TUKA = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD") & " and TCD=" & dr("tb1_TCD"))).ToString("0")
                     Dim kjh As Decimal
                     ' The rate depends on the insurer number. 1 to 299 look up 区分コード 09, and 300
                     ' to 887 look up 13. Every other number, including 888 to 900 and 915 and
@@ -304,7 +304,7 @@ Partial Public Class FPDCLASSjH30
                     ' "02" and "03" after the same year, prefecture and insurer fields.
                     strOUT += "01"
                     strOUT += DateTime.Today.ToString("yyMMdd")  ' 5.書類作成年月日        2       N        2008/11/12
-                    strOUT += Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD"))).ToString("0")  ' 6.被再保険者被扶養者区分        1       N        2008/11/12
+                    strOUT += Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD") & " and TCD=" & dr("tb1_TCD"))).ToString("0")  ' 6.被再保険者被扶養者区分        1       N        2008/11/12
                     ' The 84 reserved spaces end the 100-character header: 2 + 2 + 3 + 2 + 6 + 1 +
                     ' 84.
                     strOUT += Space(84)  ' 7.予備        84        X        2008/11/12

@@ -198,7 +198,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                                                    '6.作成年月日
                     ' Val gives 0 for text that is not numeric, so this field is one digit
                     ' whenever the value is below 10.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dw0("tb1_HCD"))).ToString("0")           '38.国民健康保険、後期高齢者医療制度の別
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dw0("tb1_HCD") & " and TCD=" & dw0("tb1_TCD"))).ToString("0")           '38.国民健康保険、後期高齢者医療制度の別
 
                     ' Field 6 is a fixed block of 84 spaces.
                     JISYFDW(6, OUTCNT) = New String(ChrW(32), 84)

@@ -405,7 +405,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
 
                     '作成主体区分     24
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & jis01("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & jis01("tb1_HCD") & " and TCD=" & jis01("tb1_TCD"))).ToString("0")
 
                     'ダミー
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)

@@ -335,9 +335,9 @@ Partial Public Class FPDCLASSjH30
                     ' differ in this field.
                     JISYFDW(4, OUTCNT) = (Date.Today()).ToString("yyMMdd")                      '交換情報識別番号(日付)
 
-                    ' The insurer type is looked up in 保険者マスタ by HCD alone, without TCD, and
+                    ' The insurer type is looked up in 保険者マスタ by HCD and TCD, and
                     ' written with format "0". A non-numeric result becomes 0 through Val.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & objReader("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & objReader("tb1_HCD") & " and TCD=" & objReader("tb1_TCD"))).ToString("0")
                     ' Fixed 84-space filler placed in field 6 of the record.
                     JISYFDW(6, OUTCNT) = Space(84)                                              'ダミー
 

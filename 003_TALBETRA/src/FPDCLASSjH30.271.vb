@@ -83,7 +83,7 @@ Partial Public Class FPDCLASSjH30
                 While jrs.Read() = True
                     Dim NENDO As DateTime = jrs!tb1_NENDO
 
-                    Dim hokensya_cd As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & jrs("tb1_HCD"))
+                    Dim hokensya_cd As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & jrs("tb1_HCD") & " and TCD=" & jrs("tb1_TCD"))
                     ' An OLDHCD of "0" means there is no old code, so the current HCD is used
                     ' instead.
                     If hokensya_cd = "0" Then hokensya_cd = ""
@@ -98,7 +98,7 @@ Partial Public Class FPDCLASSjH30
                     D += Val(OLD_HCD).ToString("000")
                     D += "01"
                     D += Date.Today.ToString("yyMMdd")
-                    D += Val(Refer2("保険者マスタ", "DIV", "HCD=" & jrs("tb1_HCD"))).ToString("0")
+                    D += Val(Refer2("保険者マスタ", "DIV", "HCD=" & jrs("tb1_HCD") & " and TCD=" & jrs("tb1_TCD"))).ToString("0")
 
                     D += Space(84)
 

@@ -177,7 +177,7 @@ Partial Public Class FPDCLASSjH30
                     ' Refer gives the old insurer code. "0" is treated as no old code, and the
                     ' current HCD is used instead. Example: OLDHCD 12 writes "012"; OLDHCD 0 with
                     ' HCD 345 writes "345".
-                    WW_HCD = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISDR("tb1_HCD")) ' 新保険コードを変換
+                    WW_HCD = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISDR("tb1_HCD") & " and TCD=" & JISDR("tb1_TCD")) ' 新保険コードを変換
                     If WW_HCD = "0" Then
                         WW_HCD = ""
                     End If
@@ -195,7 +195,7 @@ Partial Public Class FPDCLASSjH30
                     ' Creation date is today, not the fiscal year.
                     WW_KDD &= Date.Today.ToString("yyMMdd")
                     ' DIV as a single digit. Val of an empty or non-numeric value gives 0.
-                    WW_KDD &= Val(Refer2("保険者マスタ", "DIV", "HCD=" & JISDR("tb1_HCD"))).ToString("0")
+                    WW_KDD &= Val(Refer2("保険者マスタ", "DIV", "HCD=" & JISDR("tb1_HCD") & " and TCD=" & JISDR("tb1_TCD"))).ToString("0")
                     WW_KDD &= Space(84)
 
                     ' Each amount takes 13 characters: "0" for zero or positive, "-" for negative,
@@ -267,7 +267,7 @@ Partial Public Class FPDCLASSjH30
                     WW_KDD &= Val(WW_HCD02).ToString("000")
                     WW_KDD &= "02"
                     WW_KDD &= Date.Today.ToString("yyMMdd")
-                    WW_KDD &= Val(Refer2("保険者マスタ", "DIV", "HCD=" & JISDR("tb1_HCD"))).ToString("0")
+                    WW_KDD &= Val(Refer2("保険者マスタ", "DIV", "HCD=" & JISDR("tb1_HCD") & " and TCD=" & JISDR("tb1_TCD"))).ToString("0")
                     WW_KDD &= Space(84)
 
                     ' Text fields are padded with spaces up to a width measured by LenB, not Len.

@@ -87,7 +87,7 @@ Partial Public Class FPDCLASSjH30
                     Dim 年度 As Date = DAB("tb1_NENDO")
                     Dim 変換前ＨＣＤ As String
                     Dim 変換後ＨＣＤ As String
-                    変換前ＨＣＤ = Refer("保険者マスタ", "OLDHCD", "HCD=" & DAB("tb1_HCD"))
+                    変換前ＨＣＤ = Refer("保険者マスタ", "OLDHCD", "HCD=" & DAB("tb1_HCD") & " and TCD=" & DAB("tb1_TCD"))
                     If 変換前ＨＣＤ = "0" Then
                         変換前ＨＣＤ = ""
                     End If
@@ -104,7 +104,7 @@ Partial Public Class FPDCLASSjH30
                     ' different days.
                     RecDATA = RecDATA & Date.Today.ToString("yyMMdd")          '作成日付
 
-                    RecDATA = RecDATA & Val(Refer2("保険者マスタ", "DIV", "HCD=" & DAB("tb1_HCD"))).ToString("0")              '分会区分
+                    RecDATA = RecDATA & Val(Refer2("保険者マスタ", "DIV", "HCD=" & DAB("tb1_HCD") & " and TCD=" & DAB("tb1_TCD"))).ToString("0")              '分会区分
 
                     RecDATA = RecDATA & Space(84)                                    '空白
 

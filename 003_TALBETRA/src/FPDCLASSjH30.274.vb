@@ -133,7 +133,7 @@ Partial Public Class FPDCLASSjH30
                     strDat += Date.Today.ToString("yyMMdd") 'N(0706)第４表経理内容作成年月日
                     ' Val turns a non-numeric or empty lookup result into 0. A result of 10 or
                     ' more takes two characters and breaks the fixed width.
-                    strDat += Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD"))).ToString("0") 'X(0201)保険者区分
+                    strDat += Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD") & " and TCD=" & dr("tb1_TCD"))).ToString("0") 'X(0201)保険者区分
                     ' Meant to give an 84-character blank field. This assumes LenB counts a single
                     ' space as 1, so the result is one space plus 83 more.
                     strDat += If(LenB(" ") < 84, " " & New String(" ", 84 - LenB(" ")), " ") 'D(0202)空白

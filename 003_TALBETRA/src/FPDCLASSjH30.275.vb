@@ -194,7 +194,7 @@ Partial Public Class FPDCLASSjH30
                     ' This costs one extra lookup in 保険者マスタ per row. The format "0" gives one
                     ' character only while DIV is a single digit, and Val turns a non-numeric
                     ' result into 0.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & RS.Item("tb1_HCD"))).ToString("0")           '帳票作成者区分
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & RS.Item("tb1_HCD") & " and TCD=" & RS.Item("tb1_TCD"))).ToString("0")           '帳票作成者区分
                     ' Slot 6 holds 84 blanks. Slots 7 to 76 and 145 to 200 are not set by this
                     ' function and stay Nothing for each new row.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)

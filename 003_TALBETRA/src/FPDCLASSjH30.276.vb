@@ -142,7 +142,7 @@ Partial Public Class FPDCLASSjH30
                     ' Division code from 保険者マスタ for this insurer. Val turns a non-numeric result
                     ' into 0, and the "0" format gives one character only for values 0 to 9.
                     JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV",
-                                     "HCD=" & myReader("tb1_HCD"))).ToString("0")
+                                     "HCD=" & myReader("tb1_HCD") & " and TCD=" & myReader("tb1_TCD"))).ToString("0")
                     ' Slot 6 is 84 blanks. Slots 7 to 76 and 135 to 200 are not set by this
                     ' method.
                     JISYFDW(6, OUTCNT) = Space(84)

@@ -115,7 +115,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     ' The insurer's DIV from 保険者マスタ as digits; text Val cannot read as a number
                     ' gives "0".
-                    JISYFDW(5, OUTCNT) = (Val(Refer2("保険者マスタ", "DIV", "HCD=" & TORK1("tb1_HCD")))).ToString("0")
+                    JISYFDW(5, OUTCNT) = (Val(Refer2("保険者マスタ", "DIV", "HCD=" & TORK1("tb1_HCD") & " and TCD=" & TORK1("tb1_TCD")))).ToString("0")
                     ' Column 6 is an 84-space filler. Columns 7 to 76 and 126 to 200 are not set
                     ' here and keep whatever the row already held.
                     JISYFDW(6, OUTCNT) = Space(84)

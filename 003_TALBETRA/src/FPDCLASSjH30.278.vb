@@ -132,7 +132,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")
                     ' Formatted as a single digit. Text with no leading number gives Val 0, so the
                     ' field becomes "0".
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & RS("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & RS("tb1_HCD") & " and TCD=" & RS("tb1_TCD"))).ToString("0")
                     ' A fixed block of 84 blanks keeps the record's fixed-width layout.
                     JISYFDW(6, OUTCNT) = Space(84)
                     ' Each amount becomes a 13-character field: a sign character ("0" for zero or

@@ -175,7 +175,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")              '作成年月日
                     ' One extra lookup per row against 保険者マスタ for the insurer type. Val turns text
                     ' without a leading number into 0, and a type of 10 or more prints two digits.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & oraReader!tb1_HCD)).ToString("0") '保険者の種類　+(6)
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & oraReader!tb1_HCD & " and TCD=" & oraReader!tb1_TCD)).ToString("0") '保険者の種類　+(6)
                     ' 84 spaces of filler.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)                                             '予備
                     '-------------------------------------------------------------------

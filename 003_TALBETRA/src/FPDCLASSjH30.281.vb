@@ -104,7 +104,7 @@ Partial Public Class FPDCLASSjH30
                     ' Format "0" adds no padding, so a DIV of 10 or more makes the header one
                     ' character longer.
                     JISYFDW(5, OUTCNT) =
-                    Val(Refer2("保険者マスタ", "DIV", "HCD=" & p.Item("tb1_HCD"))).ToString("0") '保険者種別
+                    Val(Refer2("保険者マスタ", "DIV", "HCD=" & p.Item("tb1_HCD") & " and TCD=" & p.Item("tb1_TCD"))).ToString("0") '保険者種別
                     JISYFDW(6, OUTCNT) = New String(" ", 84) '空白
                     ' Each amount becomes 13 characters: "0" for zero or more, "-" for less, then
                     ' the absolute value padded to 12 digits. For example -1234 gives

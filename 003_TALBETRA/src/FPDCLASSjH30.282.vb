@@ -100,7 +100,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     ' Insurer type is looked up per row in 保険者マスタ. The "0" format gives one digit
                     ' for 0 to 9, but a value of 12 would print as "12".
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & Accs("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & Accs("tb1_HCD") & " and TCD=" & Accs("tb1_TCD"))).ToString("0")
                     ' An 84-character blank filler.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
 

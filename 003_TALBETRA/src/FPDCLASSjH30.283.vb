@@ -93,7 +93,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")
                     ' The insurer's DIV value is fetched through Refer2 by this row's HCD and
                     ' written with at least one digit.
-                    JISYFDW(5, OUTCNT) = Format(Val(Refer2("保険者マスタ", "DIV", "HCD=" & myrs("tb1_HCD"))), "0")
+                    JISYFDW(5, OUTCNT) = Format(Val(Refer2("保険者マスタ", "DIV", "HCD=" & myrs("tb1_HCD") & " and TCD=" & myrs("tb1_TCD"))), "0")
                     ' Fields 7 to 76 and 101 to 200 are not written by this method.
                     JISYFDW(6, OUTCNT) = Space(84)
 

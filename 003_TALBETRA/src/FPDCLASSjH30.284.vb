@@ -87,7 +87,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     ' DIV is read from the master once per row. Val turns a non-numeric or empty
                     ' result into 0.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD") & " and TCD=" & dr("tb1_TCD"))).ToString("0")
 
                     ' Fields 7 to 76 are not set here.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)    '空

@@ -82,7 +82,7 @@ Partial Public Class FPDCLASSjH30
                     ' run shares it.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                  '情報提供日
                     ' A separate lookup runs for each row to fetch DIV for the row's insurer.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & tDR("tb1_HCD"))).ToString("0")  '事業区分
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & tDR("tb1_HCD") & " and TCD=" & tDR("tb1_TCD"))).ToString("0")  '事業区分
                     ' Slots 77 to 100 take J0921 through J0993 in select order. Adding a column
                     ' means keeping both lists in step.
                     JISYFDW(6, OUTCNT) = Space(84)                                      '予備（空白）

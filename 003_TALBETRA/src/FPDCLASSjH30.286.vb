@@ -124,7 +124,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     ' One master lookup per row; Val turns a non-numeric result into 0, giving
                     ' "0".
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & HIT("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & HIT("tb1_HCD") & " and TCD=" & HIT("tb1_TCD"))).ToString("0")
                     ' Exactly 84 blanks, so the record width does not depend on data.
                     JISYFDW(6, OUTCNT) = Space(84)
 

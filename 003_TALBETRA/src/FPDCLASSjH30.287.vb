@@ -92,7 +92,7 @@ Partial Public Class FPDCLASSjH30
             If DA.HasRows Then
                 While DA.Read()
                     Dim str年度 As Date = DA("tb1_NENDO")
-                    Dim ｵｰﾙﾄﾞH保険者 As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & DA("tb1_HCD"))
+                    Dim ｵｰﾙﾄﾞH保険者 As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & DA("tb1_HCD") & " and TCD=" & DA("tb1_TCD"))
                     If ｵｰﾙﾄﾞH保険者 = "0" Then
                         ｵｰﾙﾄﾞH保険者 = ""
                     End If
@@ -103,7 +103,7 @@ Partial Public Class FPDCLASSjH30
                     Str += Val(後期ビューhcd).ToString("000")
                     Str += "01"
                     Str += Date.Today.ToString("yyMMdd")
-                    Str += Val(Refer2("保険者マスタ", "DIV", "HCD=" & DA("tb1_HCD"))).ToString("0")
+                    Str += Val(Refer2("保険者マスタ", "DIV", "HCD=" & DA("tb1_HCD") & " and TCD=" & DA("tb1_TCD"))).ToString("0")
                     Str += "".PadLeft(84, " ")
 
                     Str += If(DA("tb1_J0011") >= 0, "0" + (Math.Abs(Decimal.Parse(DA("tb1_J0011")))).ToString("000000000000"), "-" + (Math.Abs(Decimal.Parse(DA("tb1_J0011")))).ToString("000000000000"))

@@ -133,9 +133,9 @@ Partial Public Class FPDCLASSjH30
                     ' The creation date is the day the code runs, so the same data gives different
                     ' output on another day.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    ' This lookup is keyed by insurer code alone and is made once for every row
+                    ' This lookup is keyed by insurer and prefecture codes and is made once for every row
                     ' read.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader.Item("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader.Item("tb1_HCD") & " and TCD=" & dbReader.Item("tb1_TCD"))).ToString("0")
                     ' Slots 7 to 76 and 124 to 200 are not set here and stay Nothing. Slot 6 is an
                     ' 84-space filler.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)

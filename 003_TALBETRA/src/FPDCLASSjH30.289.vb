@@ -182,7 +182,7 @@ Partial Public Class FPDCLASSjH30
                     '作成日：当日日付
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")
                     '保険者区分
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader("tb1_HCD") & " and TCD=" & dbReader("tb1_TCD"))).ToString("0")
                     'フィラー
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
 

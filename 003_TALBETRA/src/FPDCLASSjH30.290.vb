@@ -102,7 +102,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")
                     ' Val turns a lookup result that isn't numeric into 0, so this field is always
                     ' at least one digit.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD") & " and TCD=" & rs("tb1_TCD"))).ToString("0")
 
                     ' Field 6 is a filler of 84 spaces. Fields 7 to 76 are never set here.
                     JISYFDW(6, OUTCNT) = New String(CChar(" "), 84)

@@ -116,7 +116,7 @@ Partial Public Class FPDCLASSjH30
                     ' This is the date of the run, not a stored value, so the same data produces a
                     ' different record on another day.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")      '１０）作成年月日
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD"))).ToString("0") '１１）保険者種類区分
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD") & " and TCD=" & rs("tb1_TCD"))).ToString("0") '１１）保険者種類区分
                     ' The reserved field is always 84 spaces.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)    '２）予備
 

@@ -100,7 +100,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = System.DateTime.Today.ToString("yyMMdd")
 
                     '   保険者種別
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD" & "=" & rs("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD" & "=" & rs("tb1_HCD") & " and TCD=" & rs("tb1_TCD"))).ToString("0")
 
                     '   予備
                     JISYFDW(6, OUTCNT) = Space(84)

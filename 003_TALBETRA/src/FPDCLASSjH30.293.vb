@@ -122,8 +122,8 @@ Partial Public Class FPDCLASSjH30
                     ' Uses the run date, so the same data produces different output on another
                     ' day.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                                     '作成年月日                  6   17
-                    ' Looked up by HCD alone and written as a single digit.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr_JISNC("tb1_HCD"))).ToString("0")  '保険制度                    1   23
+                    ' Looked up by HCD and TCD and written as a single digit.
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr_JISNC("tb1_HCD") & " and TCD=" & dr_JISNC("tb1_TCD"))).ToString("0")  '保険制度                    1   23
 
                     ' Indexes 7 to 76 are not assigned by this method. The amount fields start at
                     ' 77.

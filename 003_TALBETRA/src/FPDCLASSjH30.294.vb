@@ -90,7 +90,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     ' The insurer's DIV is written as one digit when it is below 10. Val turns
                     ' empty or non-numeric text into 0.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & wkDr("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & wkDr("tb1_HCD") & " and TCD=" & wkDr("tb1_TCD"))).ToString("0")
 
                     ' DJON0C018 writes its own 84 spaces and never reads this field.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)

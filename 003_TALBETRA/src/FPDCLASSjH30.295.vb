@@ -126,8 +126,8 @@ Partial Public Class FPDCLASSjH30
 
                     ' Unless this lookup gives "0" or an empty string, its OLDHCD result replaces
                     ' the row's HCD in the record. Otherwise the row's own HCD is used. The lookup
-                    ' filters on HCD alone, not TCD.
-                    hcd_STR = Refer("保険者マスタ", "OLDHCD", "HCD=" & PF縦D!tb1_HCD)
+                    ' filters on HCD and TCD.
+                    hcd_STR = Refer("保険者マスタ", "OLDHCD", "HCD=" & PF縦D!tb1_HCD & " and TCD=" & PF縦D!tb1_TCD)
 
                     If hcd_STR = "0" Then '0の時に空に
                         hcd_STR = ""
@@ -153,7 +153,7 @@ Partial Public Class FPDCLASSjH30
                     stw += Date.Today.ToString("yyMMdd")                                   '処理年月日
                     ' This must be a single digit 0 to 9 to keep the field one character wide. Val
                     ' of a non-numeric or empty result gives 0.
-                    stw += Val(Refer2("保険者マスタ", "DIV", "HCD=" & PF縦D!tb1_HCD)).ToString("0")    '進捗区分
+                    stw += Val(Refer2("保険者マスタ", "DIV", "HCD=" & PF縦D!tb1_HCD & " and TCD=" & PF縦D!tb1_TCD)).ToString("0")    '進捗区分
                     stw += "".PadRight(84)   '保険者名称
 
                     'J1014   医科医療費

@@ -116,7 +116,7 @@ Partial Public Class FPDCLASSjH30
                     ' The creation date is today's date, not a date taken from the record year.
                     JISYFDW(4, OUTCNT) = System.DateTime.Today.ToString("yyMMdd")
                     ' An empty or missing DIV gives Val 0, which is written as "0".
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & ODR!tb1_HCD)).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & ODR!tb1_HCD & " and TCD=" & ODR!tb1_TCD)).ToString("0")
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
 
                     ' Each amount becomes a sign character ("0" or "-") plus twelve digits, so

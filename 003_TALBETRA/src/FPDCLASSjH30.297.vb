@@ -102,7 +102,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd") '処理年月日
 
                     '国保連区分[J060]
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & OdrREAD("tb1_HCD"))).ToString("0") '10:国保連 40:市町村
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & OdrREAD("tb1_HCD") & " and TCD=" & OdrREAD("tb1_TCD"))).ToString("0") '10:国保連 40:市町村
 
                     '予備[J070]          
                     JISYFDW(6, OUTCNT) = New String(" "c, 84) '60~143(12,84)

@@ -87,7 +87,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")
                     ' The category is the DIV of this insurer in 保険者マスタ. Val makes a non-numeric
                     ' result 0, and format "0" keeps every digit of a larger value.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD") & " and TCD=" & dr("tb1_TCD"))).ToString("0")
                     ' Field 6 is 84 spaces of filler. Fields 7 to 76 and 101 to 200 are left unset
                     ' by this method.
                     JISYFDW(6, OUTCNT) = New String(CChar(" "), 84)

@@ -83,8 +83,8 @@ Partial Public Class FPDCLASSjH30
                     ' Today's date, not the fiscal year, so rerunning on another day changes this
                     ' field.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    ' The division comes from 保険者マスタ, looked up by insurer code alone.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & DBREADER30.Item("tb1_HCD"))).ToString("0")
+                    ' The division comes from 保険者マスタ, looked up by insurer and prefecture codes.
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & DBREADER30.Item("tb1_HCD") & " and TCD=" & DBREADER30.Item("tb1_TCD"))).ToString("0")
                     ' Field 6 is an 84-space filler. Fields 7 to 76 are not set by this function.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
                     ' Each value becomes 13 characters: a sign character ("0" when zero or above,

@@ -101,9 +101,9 @@ Partial Public Class FPDCLASSjH30
                         ' Stamped with the run date, so output differs from day to day for the
                         ' same data.
                         JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")
-                        ' The DIV lookup filters on HCD only, not on prefecture. The result passes
+                        ' The DIV lookup filters on HCD and TCD. The result passes
                         ' through Val and is written as a single digit.
-                        JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr00("tb1_HCD"))).ToString("0")          '04/14
+                        JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr00("tb1_HCD") & " and TCD=" & dr00("tb1_TCD"))).ToString("0")          '04/14
                         ' Slot 6 is filled with 84 blanks.
                         JISYFDW(6, OUTCNT) = New String(" ", 84)
                         ' Each amount becomes a sign character ("0" for zero or more, "-" for

@@ -79,7 +79,7 @@ Partial Public Class FPDCLASSjH30
                     ' run day.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
 
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD") & " and TCD=" & dr("tb1_TCD"))).ToString("0")
                     ' Slot 6 is 84 spaces of filler. Slots 7 to 76 are not set here.
                     JISYFDW(6, OUTCNT) = Space(84)
 

@@ -100,7 +100,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd") '情報管理用日付
                     ' Val turns a non-numeric result into 0. The "0" format gives one character
                     ' only for 0-9, and a larger value lengthens the header.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD"))).ToString("0") '情報管理用枝番
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD") & " and TCD=" & dr("tb1_TCD"))).ToString("0") '情報管理用枝番
                     JISYFDW(6, OUTCNT) = Space(84) '予備1
 
                     ' Each amount becomes 13 characters: a sign character ("0" for zero or

@@ -96,7 +96,7 @@ Partial Public Class FPDCLASSjH30
 
                     Dim tb1_NENDO As DateTime = CDate(DREADER11("tb1_NENDO"))
 
-                    Dim w保険者番号 As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & DREADER11("tb1_HCD"))
+                    Dim w保険者番号 As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & DREADER11("tb1_HCD") & " and TCD=" & DREADER11("tb1_TCD"))
                     ' A lookup result of "0" counts as no old number, so the record falls back to
                     ' tb1_HCD.
                     If w保険者番号 = "0" Then w保険者番号 = ""
@@ -116,7 +116,7 @@ Partial Public Class FPDCLASSjH30
                     OUTDATA = OUTDATA & Date.Today.ToString("yyMMdd")
                     ' DIV is written as at least one digit, and an empty or non-numeric lookup
                     ' becomes 0.
-                    OUTDATA = OUTDATA & Val(Refer2("保険者マスタ", "DIV", "HCD=" & DREADER11("tb1_HCD"))).ToString("0")
+                    OUTDATA = OUTDATA & Val(Refer2("保険者マスタ", "DIV", "HCD=" & DREADER11("tb1_HCD") & " and TCD=" & DREADER11("tb1_TCD"))).ToString("0")
                     ' The header is yy(2) + TCD(2) + insurer(3) + "01"(2) + yyMMdd(6) + DIV(1) +
                     ' 84 spaces, for 100 characters. That holds only while each numeric part stays
                     ' within its padded width.

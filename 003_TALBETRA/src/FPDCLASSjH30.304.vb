@@ -130,7 +130,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' A non-empty OLDHCD other than "0" replaces the current insurer number in the
                     ' record. A value of "0" counts as having no old number.
-                    Dim wK As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & rsBody("tb1_HCD"))
+                    Dim wK As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & rsBody("tb1_HCD") & " and TCD=" & rsBody("tb1_TCD"))
                     If wK = "0" Then wK = ""
                     Dim wHCDX As String
                     wHCDX = If(wK <> "", wK, rsBody("tb1_HCD"))
@@ -160,7 +160,7 @@ Partial Public Class FPDCLASSjH30
                     SetData &= System.DateTime.Today.ToString("yyMMdd")
 
                     ''' サービス分類
-                    SetData &= Val(Refer2("保険者マスタ", "DIV", "HCD=" & rsBody("tb1_HCD"))).ToString("0")
+                    SetData &= Val(Refer2("保険者マスタ", "DIV", "HCD=" & rsBody("tb1_HCD") & " and TCD=" & rsBody("tb1_TCD"))).ToString("0")
 
                     '空白項目
                     SetData &= New String(" ", 84)

@@ -158,7 +158,7 @@ Partial Public Class FPDCLASSjH30
                     ' An OLDHCD of "0" counts as absent. When an old number is present, it
                     ' replaces HCD in the header. For example, an OLDHCD of "27" is written as
                     ' "027".
-                    HLD1 = Refer("保険者マスタ", "OLDHCD", "HCD=" & s("tb1_HCD"))
+                    HLD1 = Refer("保険者マスタ", "OLDHCD", "HCD=" & s("tb1_HCD") & " and TCD=" & s("tb1_TCD"))
                     If HLD1 = "0" Then HLD1 = ""
 
                     Dim Hoken_Ban_str As String
@@ -180,7 +180,7 @@ Partial Public Class FPDCLASSjH30
                     出力文字列 &= Val(Hoken_Ban_str).ToString("000")
                     出力文字列 &= "01"
                     出力文字列 &= Date.Today.ToString("yyMMdd")
-                    出力文字列 &= Val(Refer2("保険者マスタ", "DIV", "HCD=" & s("tb1_HCD"))).ToString("0")
+                    出力文字列 &= Val(Refer2("保険者マスタ", "DIV", "HCD=" & s("tb1_HCD") & " and TCD=" & s("tb1_TCD"))).ToString("0")
                     出力文字列 &= New String(" ", 84)
                     出力文字列 &= "000000"
 

@@ -280,7 +280,7 @@ Partial Public Class FPDCLASSjH30
 
                     '=================================================
                     '自治体コード 変換対応 2007/08/03
-                    Dim ihoiho As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & DR.Item("tb1_HCD"))
+                    Dim ihoiho As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & DR.Item("tb1_HCD") & " and TCD=" & DR.Item("tb1_TCD"))
                     ' An old code of "0" counts as no old code, so the stored HCD is written
                     ' instead.
                     If ihoiho = "0" Then ihoiho = ""
@@ -310,7 +310,7 @@ Partial Public Class FPDCLASSjH30
                     ' value of 10 or more prints two digits and shifts the line. The run date just
                     ' above is read from the clock again for each line, so a run crossing midnight
                     ' can stamp the lines of one record with different dates.
-                    wstr = wstr & Val(Refer2("保険者マスタ", "DIV", "HCD=" & DR.Item("tb1_HCD"))).ToString("0")
+                    wstr = wstr & Val(Refer2("保険者マスタ", "DIV", "HCD=" & DR.Item("tb1_HCD") & " and TCD=" & DR.Item("tb1_TCD"))).ToString("0")
                     wstr = wstr & Space(84)
 
                     ' This is a text field 16 wide, measured by LenB. A shorter value is padded
@@ -599,7 +599,7 @@ Partial Public Class FPDCLASSjH30
 
                     'ファイル作成年月日
                     wstr = wstr & System.DateTime.Today.ToString("yyMMdd")
-                    wstr = wstr & Val(Refer2("保険者マスタ", "DIV", "HCD=" & DR.Item("tb1_HCD"))).ToString("0")
+                    wstr = wstr & Val(Refer2("保険者マスタ", "DIV", "HCD=" & DR.Item("tb1_HCD") & " and TCD=" & DR.Item("tb1_TCD"))).ToString("0")
                     wstr = wstr & Space(84)
 
                     If LenB(DR.Item("tb1_J001006")) >= 16 Then
@@ -862,7 +862,7 @@ Partial Public Class FPDCLASSjH30
 
                     'ファイル作成年月日
                     wstr = wstr & System.DateTime.Today.ToString("yyMMdd")
-                    wstr = wstr & Val(Refer2("保険者マスタ", "DIV", "HCD=" & DR.Item("tb1_HCD"))).ToString("0")
+                    wstr = wstr & Val(Refer2("保険者マスタ", "DIV", "HCD=" & DR.Item("tb1_HCD") & " and TCD=" & DR.Item("tb1_TCD"))).ToString("0")
                     wstr = wstr & Space(84)
 
                     If LenB(DR.Item("tb1_J001011")) >= 16 Then
@@ -1125,7 +1125,7 @@ Partial Public Class FPDCLASSjH30
 
                     'ファイル作成年月日
                     wstr = wstr & System.DateTime.Today.ToString("yyMMdd")
-                    wstr = wstr & Val(Refer2("保険者マスタ", "DIV", "HCD=" & DR.Item("tb1_HCD"))).ToString("0")
+                    wstr = wstr & Val(Refer2("保険者マスタ", "DIV", "HCD=" & DR.Item("tb1_HCD") & " and TCD=" & DR.Item("tb1_TCD"))).ToString("0")
                     wstr = wstr & Space(84)
 
                     If LenB(DR.Item("tb1_J001016")) >= 16 Then

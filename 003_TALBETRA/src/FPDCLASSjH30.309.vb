@@ -174,7 +174,7 @@ Partial Public Class FPDCLASSjH30
                     '保険者コード
                     'マスタ変換
                     Dim FC0020 As String = ""
-                    FC0020 = Refer("保険者マスタ", "OLDHCD", "HCD=" & dr("tb1_HCD"))
+                    FC0020 = Refer("保険者マスタ", "OLDHCD", "HCD=" & dr("tb1_HCD") & " and TCD=" & dr("tb1_TCD"))
                     ' A "0" from the master counts as no old code, so the row's own HCD is used. A
                     ' non-zero OLDHCD replaces HCD in the output, even though the filters above
                     ' select by HCD.
@@ -198,7 +198,7 @@ Partial Public Class FPDCLASSjH30
                     OUTWORK &= Date.Today.ToString("yyMMdd")
                     ' One-digit group code from the insurer master. An empty result gives "0", and
                     ' a value of 10 or more widens the header.
-                    OUTWORK &= Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD"))).ToString("0")                  '集団区分
+                    OUTWORK &= Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD") & " and TCD=" & dr("tb1_TCD"))).ToString("0")                  '集団区分
                     ' The header fields take 2+2+3+2+6+1 = 16 characters, and these 84 spaces
                     ' bring it to 100 before the amounts begin.
                     OUTWORK &= Space(84)
@@ -254,7 +254,7 @@ Partial Public Class FPDCLASSjH30
                     OUTWORK &= Val(FC0020).ToString("000")                                                                        '保険者コード
                     OUTWORK &= "02"
                     OUTWORK &= Date.Today.ToString("yyMMdd")
-                    OUTWORK &= Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD"))).ToString("0")                  '集団区分
+                    OUTWORK &= Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD") & " and TCD=" & dr("tb1_TCD"))).ToString("0")                  '集団区分
                     OUTWORK &= Space(84)
                     OUTWORK &= If(dr("tb1_J0111") >= 0, "0" & Math.Abs(Decimal.Parse(dr("tb1_J0111"))).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(dr("tb1_J0111"))).ToString("000000000000"))
                     OUTWORK &= If(dr("tb1_J0112") >= 0, "0" & Math.Abs(Decimal.Parse(dr("tb1_J0112"))).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(dr("tb1_J0112"))).ToString("000000000000"))

@@ -160,7 +160,7 @@ Partial Public Class FPDCLASSjH30
                     Dim 年度 As Date = dr("tb1_NENDO")
                     ' A lookup result of "0" is treated the same as empty. In both cases the
                     ' insurer's own HCD is written instead.
-                    Dim 保険者番号 As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & dr("tb1_HCD"))
+                    Dim 保険者番号 As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & dr("tb1_HCD") & " and TCD=" & dr("tb1_TCD"))
                     If 保険者番号 = "0" Then
                         保険者番号 = ""
                     End If
@@ -183,7 +183,7 @@ Partial Public Class FPDCLASSjH30
                     strLine = strLine & System.DateTime.Today.ToString("yyMMdd")
                     ' One-digit DIV from the insurer master. A non-numeric value becomes 0 through
                     ' Val.
-                    strLine = strLine & Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD"))).ToString("0")
+                    strLine = strLine & Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD") & " and TCD=" & dr("tb1_TCD"))).ToString("0")
                     ' The key is 2+2+3+2+6+1 = 16 characters. These 84 spaces bring the header to
                     ' 100.
                     strLine = strLine & Space(84)
@@ -238,7 +238,7 @@ Partial Public Class FPDCLASSjH30
                     strLine = strLine & Val(HCD).ToString("000")
                     strLine = strLine & "02"
                     strLine = strLine & System.DateTime.Today.ToString("yyMMdd")
-                    strLine = strLine & Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD"))).ToString("0")
+                    strLine = strLine & Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD") & " and TCD=" & dr("tb1_TCD"))).ToString("0")
                     ' Same 100-character header as record 01, then the second block of amounts.
                     strLine = strLine & Space(84)
                     ' Same 13-character sign-and-digits layout as record 01.

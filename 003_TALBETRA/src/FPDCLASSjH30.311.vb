@@ -153,7 +153,7 @@ Partial Public Class FPDCLASSjH30
             If DR.HasRows = True Then
                 While DR.Read
                     Dim W対象年度 As Date = DR.Item("tb1_NENDO")
-                    Dim W保険者番号 As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & DR.Item("tb1_HCD"))
+                    Dim W保険者番号 As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & DR.Item("tb1_HCD") & " and TCD=" & DR.Item("tb1_TCD"))
                     If W保険者番号 = "0" Then
                         W保険者番号 = ""
                     End If
@@ -168,7 +168,7 @@ Partial Public Class FPDCLASSjH30
                     '***** 作成年月日
                     WW_CSVDATA += Date.Today.ToString("yyMMdd")
                     '***** 作成区分
-                    WW_CSVDATA += Val(Refer2("保険者マスタ", "DIV", "HCD=" & DR.Item("tb1_HCD"))).ToString("0")
+                    WW_CSVDATA += Val(Refer2("保険者マスタ", "DIV", "HCD=" & DR.Item("tb1_HCD") & " and TCD=" & DR.Item("tb1_TCD"))).ToString("0")
                     '***** FILLER(0)
                     WW_CSVDATA += New String(" ", 84)
 
@@ -218,7 +218,7 @@ Partial Public Class FPDCLASSjH30
                     '***** 作成年月日
                     WW_CSVDATA += Date.Today.ToString("yyMMdd")
                     '***** 作成区分
-                    WW_CSVDATA += Val(Refer2("保険者マスタ", "DIV", "HCD=" & DR.Item("tb1_HCD"))).ToString("0")
+                    WW_CSVDATA += Val(Refer2("保険者マスタ", "DIV", "HCD=" & DR.Item("tb1_HCD") & " and TCD=" & DR.Item("tb1_TCD"))).ToString("0")
                     '***** FILLER(0)
                     WW_CSVDATA += New String(" ", 84)
 

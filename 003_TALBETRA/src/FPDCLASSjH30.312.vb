@@ -167,7 +167,7 @@ Partial Public Class FPDCLASSjH30
                     Dim cOLDHCD As String
                     ' The lookup and the filters use the current HCD; only the code printed in the
                     ' records can be the old one.
-                    cOLDHCD = Refer("保険者マスタ", "OLDHCD", "HCD=" & objDR("tb1_HCD"))
+                    cOLDHCD = Refer("保険者マスタ", "OLDHCD", "HCD=" & objDR("tb1_HCD") & " and TCD=" & objDR("tb1_TCD"))
                     ' A "0" from the lookup means there is no old code, the same as an empty
                     ' result.
                     If cOLDHCD = "0" Then cOLDHCD = ""
@@ -190,7 +190,7 @@ Partial Public Class FPDCLASSjH30
                     ' different records.
                     wLine += Date.Today.ToString("yyMMdd")
                     ' One digit as long as DIV is below 10.
-                    wLine += Val(Refer2("保険者マスタ", "DIV", "HCD=" & objDR("tb1_HCD"))).ToString("0")
+                    wLine += Val(Refer2("保険者マスタ", "DIV", "HCD=" & objDR("tb1_HCD") & " and TCD=" & objDR("tb1_TCD"))).ToString("0")
                     ' Fills the header to 100 characters so the first amount starts at column 101.
                     ' Each amount after it is 13 characters: "0" for zero or positive, "-" for
                     ' negative, then the absolute value in 12 digits. For example 1234 gives
@@ -278,7 +278,7 @@ Partial Public Class FPDCLASSjH30
                     wLine += Val(wHCD).ToString("000")
                     wLine += "02"
                     wLine += Date.Today.ToString("yyMMdd")
-                    wLine += Val(Refer2("保険者マスタ", "DIV", "HCD=" & objDR("tb1_HCD"))).ToString("0")
+                    wLine += Val(Refer2("保険者マスタ", "DIV", "HCD=" & objDR("tb1_HCD") & " and TCD=" & objDR("tb1_TCD"))).ToString("0")
                     wLine += Space(84)
                     '（保）保険料滞納額（現年度）
                     wLine += If(objDR("tb1_J0111") >= 0, "0" & Math.Abs(Decimal.Parse(objDR("tb1_J0111"))).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(objDR("tb1_J0111"))).ToString("000000000000"))

@@ -116,7 +116,7 @@ Partial Public Class FPDCLASSjH30
                     Dim wNENDO As Date = rsAdo("tb1_NENDO")
 
                     ' An OLDHCD of "0" is treated as no old number.
-                    Dim wk_HCD As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & rsAdo("tb1_HCD"))
+                    Dim wk_HCD As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & rsAdo("tb1_HCD") & " and TCD=" & rsAdo("tb1_TCD"))
                     If wk_HCD = "0" Then
                         wk_HCD = ""
                     End If
@@ -141,7 +141,7 @@ Partial Public Class FPDCLASSjH30
                     '処理年月日
                     OUTDAT = OUTDAT + System.DateTime.Today.ToString("yyMMdd")
                     '事業区分
-                    OUTDAT = OUTDAT + Val(Refer2("保険者マスタ", "DIV", "HCD=" & rsAdo("tb1_HCD"))).ToString("0")
+                    OUTDAT = OUTDAT + Val(Refer2("保険者マスタ", "DIV", "HCD=" & rsAdo("tb1_HCD") & " and TCD=" & rsAdo("tb1_TCD"))).ToString("0")
                     '予備
                     OUTDAT = OUTDAT + New String(" ", 84)
                     '前月療養給付費等分一般（項目1）

@@ -102,7 +102,7 @@ Partial Public Class FPDCLASSjH30
                     Dim w保険者Code As String
                     Dim w保険者OLDHCD As String
                     w年度 = CDate(myReader("tb1_NENDO"))
-                    w保険者OLDHCD = Refer("保険者マスタ", "OLDHCD", "HCD=" & myReader("tb1_HCD"))
+                    w保険者OLDHCD = Refer("保険者マスタ", "OLDHCD", "HCD=" & myReader("tb1_HCD") & " and TCD=" & myReader("tb1_TCD"))
                     ' An OLDHCD of "0" is treated the same as having no old code.
                     If w保険者OLDHCD = "0" Then
                         w保険者OLDHCD = ""
@@ -135,7 +135,7 @@ Partial Public Class FPDCLASSjH30
                     '線形番号（６桁）
                     strOUT += Date.Today.ToString("yyMMdd")
                     '会計区分（１桁）
-                    strOUT += Val(Refer2("保険者マスタ", "DIV", "HCD=" & myReader("tb1_HCD"))).ToString("0")
+                    strOUT += Val(Refer2("保険者マスタ", "DIV", "HCD=" & myReader("tb1_HCD") & " and TCD=" & myReader("tb1_TCD"))).ToString("0")
 
                     'ダミー領域（８４バイト）
                     strOUT += Space(84)

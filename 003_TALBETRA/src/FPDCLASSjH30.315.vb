@@ -140,7 +140,7 @@ Partial Public Class FPDCLASSjH30
                     ' The value looked up is passed through Val and formatted with "0".
                     ' Non-numeric or empty text becomes "0", and a value of 10 or more widens the
                     ' field beyond one character.
-                    JISYFDW(05, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & Reader("tb1_HCD"))).ToString("0")  '集約プロトコル分類
+                    JISYFDW(05, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & Reader("tb1_HCD") & " and TCD=" & Reader("tb1_TCD"))).ToString("0")  '集約プロトコル分類
                     ' This is filler of 84 spaces that keeps the later fields at their fixed
                     ' offsets.
                     JISYFDW(06, OUTCNT) = New String(" ", 84)                  'ダミデータ

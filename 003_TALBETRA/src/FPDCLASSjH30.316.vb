@@ -144,9 +144,9 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(3, OUTCNT) = "02"
                     ' Record creation date, taken from the server clock when each record is built.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd") ':ﾌｧｲﾙ作成年月日
-                    ' This lookup filters on HCD only, not TCD. Val turns a result with no leading
+                    ' This lookup filters on HCD and TCD. Val turns a result with no leading
                     ' digits into 0, giving "0".
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & RS05("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & RS05("tb1_HCD") & " and TCD=" & RS05("tb1_TCD"))).ToString("0")
                     ' Reserve field, always 84 spaces.
                     JISYFDW(6, OUTCNT) = New String(" ", 84) ':予備項目
 

@@ -148,7 +148,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     ' The value is a single digit only while DIV is 0 to 9; a value of 10 or more
                     ' makes the field wider. Val turns a non-numeric result into 0.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & myReader("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & myReader("tb1_HCD") & " and TCD=" & myReader("tb1_TCD"))).ToString("0")
                     ' Filler of exactly 84 spaces in slot 6.
                     JISYFDW(6, OUTCNT) = Space(84)
                     ' Signed amount layout is 13 characters: "0" for zero or positive, "-" for

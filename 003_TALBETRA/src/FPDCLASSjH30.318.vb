@@ -159,7 +159,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                      '5 集計年月日
                     ' Val turns an empty or non-numeric DIV into 0, so this field is always at
                     ' least one digit.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & RS1jh("tb1_HCD"))).ToString("0") '7 保険者区分
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & RS1jh("tb1_HCD") & " and TCD=" & RS1jh("tb1_TCD"))).ToString("0") '7 保険者区分
                     ' Filler of exactly 84 spaces. The fixed record width depends on this length.
                     JISYFDW(6, OUTCNT) = Space(84)                                          '8 空白
                     ' Month layout: each month suffix (10 to 15) puts its year-month in slot 47 to

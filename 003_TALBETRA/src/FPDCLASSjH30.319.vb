@@ -178,9 +178,9 @@ Partial Public Class FPDCLASSjH30
                     ' This is stamped with the run date, not the data year, so rerunning the same
                     ' query on another day produces different records.
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")
-                    ' DIV is looked up in 保険者マスタ by HCD alone, without TCD. Val turns a missing or
+                    ' DIV is looked up in 保険者マスタ by HCD and TCD. Val turns a missing or
                     ' non-numeric result into "0".
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD") & " and TCD=" & dr("tb1_TCD"))).ToString("0")
                     ' This is an 84-space filler field.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
                     ' Text fields are right-padded with spaces to a LenB of 10. A value whose LenB

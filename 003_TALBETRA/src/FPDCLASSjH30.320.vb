@@ -80,9 +80,9 @@ Partial Public Class FPDCLASSjH30
                     ' This is the date of the run, not of the data, so output for the same rows
                     ' differs from day to day.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    ' The lookup matches on HCD only, not TCD, and writes a single digit. Val
+                    ' The lookup matches on HCD and TCD, and writes a single digit. Val
                     ' turns an empty result into "0".
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & objRS("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & objRS("tb1_HCD") & " and TCD=" & objRS("tb1_TCD"))).ToString("0")
                     ' This field is always 84 spaces.
                     JISYFDW(6, OUTCNT) = New String(CType(Chr(32), Char), 84)
                     ' Padded with spaces to 10, measured by LenB. Values already 10 or longer are

@@ -143,7 +143,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd") '作成年月日
                     ' Val turns a missing or non-numeric result into 0. Format "0" writes at least
                     ' one digit and never truncates.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & objCon("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & objCon("tb1_HCD") & " and TCD=" & objCon("tb1_TCD"))).ToString("0")
                     ' Field 6 is a fixed block of 84 spaces.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
                     'nullの場合に0で埋める

@@ -131,7 +131,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(2, OUTCNT) = Val(ADPCON("tb1_HCD")).ToString("000") '保険者番号
                     JISYFDW(3, OUTCNT) = "02" '分類区分の設定
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd") '伝送日付
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & ADPCON("tb1_HCD"))).ToString("0") '保険者区分
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & ADPCON("tb1_HCD") & " and TCD=" & ADPCON("tb1_TCD"))).ToString("0") '保険者区分
                     JISYFDW(6, OUTCNT) = New String(" ", 84) 'スペース(84)
 
                     JISYFDW(47, OUTCNT) = If(LenB(ADPCON("tb1_J100110")) < 10, (ADPCON("tb1_J100110") & New String(" ", 10 - LenB(ADPCON("tb1_J100110")))), (ADPCON("tb1_J100110"))) '病院所在地上1桁.必須入力。既定値(-:直接入力)

@@ -123,7 +123,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")      '-- 作成日付
                     ' Val turns an empty or non-numeric result into 0, so the field is "0" in that
                     ' case.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & reader("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & reader("tb1_HCD") & " and TCD=" & reader("tb1_TCD"))).ToString("0")
                     ' This blank field holds exactly 84 spaces, which keeps the record width
                     ' fixed.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)                   '-- ブランク

@@ -300,7 +300,7 @@ Partial Public Class FPDCLASSjH30
                     ' This is the run date, so the same data run on different days gives different
                     ' records.
                     JISYFDW(4, OUTCNT) = (Date.Today).ToString("yyMMdd") 'ＪコードＴ1~ ＪコードＴ4①
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & OdbR.Item("tb1_HCD"))).ToString("0") 'ＪコードＴ5 ＪコードＴ5
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & OdbR.Item("tb1_HCD") & " and TCD=" & OdbR.Item("tb1_TCD"))).ToString("0") 'ＪコードＴ5 ＪコードＴ5
 
                     JISYFDW(6, OUTCNT) = New String(" ", 84) 'ＪコードＴ6～ ＪコードＴ8 ダミー項目
 

@@ -97,8 +97,8 @@ strSQL = "Select "
                     JISYFDW(3, OUTCNT) = "02"
                     ' The run date, not the report year, is stamped as yyMMdd.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    ' DIV is looked up once per row by HCD alone and written as a single digit.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD"))).ToString("0")
+                    ' DIV is looked up once per row by HCD and TCD and written as a single digit.
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD") & " and TCD=" & dr("tb1_TCD"))).ToString("0")
                     ' Fixed 84-space filler so that later fields fall at their set positions.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
 

@@ -139,7 +139,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     ' Val turns an empty or non-numeric DIV into 0. ToString("0") gives one
                     ' character for 0 to 9.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr1("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr1("tb1_HCD") & " and TCD=" & dr1("tb1_TCD"))).ToString("0")
                     ' 84 spaces of filler.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
                     ' Signed amounts are 13 characters: "0" for zero or positive, "-" for

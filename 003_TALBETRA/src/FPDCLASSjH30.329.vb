@@ -113,7 +113,7 @@ Partial Public Class FPDCLASSjH30
                     '処理日付
                     JISYFDW(4, OUTCNT) = System.DateTime.Today.ToString("yyMMdd")
                     '種別コード
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD") & " and TCD=" & dr("tb1_TCD"))).ToString("0")
                     'ブランク
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
                     '国庫 合計

@@ -153,7 +153,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     ' Format "0" sets a minimum of one digit, not a width, so a two-digit DIV
                     ' widens the field.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & SR("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & SR("tb1_HCD") & " and TCD=" & SR("tb1_TCD"))).ToString("0")
                     JISYFDW(6, OUTCNT) = Space(84)
 
                     ' Signed field: one sign character ("0" or "-") plus 12 digits, 13 in all.

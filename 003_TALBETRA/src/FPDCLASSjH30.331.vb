@@ -70,7 +70,7 @@ Partial Public Class FPDCLASSjH30
 
                     JISYFDW(3, OUTCNT) = "06"
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dA.Item("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dA.Item("tb1_HCD") & " and TCD=" & dA.Item("tb1_TCD"))).ToString("0")
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
 
                     JISYFDW(77, OUTCNT) = If(dA.Item("tb1_J4212") >= 0, "0" & (Math.Abs(Decimal.Parse(dA.Item("tb1_J4212")))).ToString("000000000000"), "-" & (Math.Abs(Decimal.Parse(dA.Item("tb1_J4212")))).ToString("000000000000"))

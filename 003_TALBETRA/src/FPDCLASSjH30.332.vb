@@ -175,7 +175,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")              'システム日付
                     ' The division is looked up in 保険者マスタ by HCD and written as one digit; a
                     ' larger number widens the field.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD"))).ToString("0")        '事業所区分
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD") & " and TCD=" & rs("tb1_TCD"))).ToString("0")        '事業所区分
                     ' Filler of 84 spaces.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)                       '予備
                     ' Signed 13-character layout used for every amount below: one sign character,

@@ -141,7 +141,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' Val and the format "0" give a one-digit field as long as DIV is 0–9. A
                     ' larger DIV gives more digits.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & joy06("tb1_HCD"))).ToString("0")  '事業区分
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & joy06("tb1_HCD") & " and TCD=" & joy06("tb1_TCD"))).ToString("0")  '事業区分
                     ' This is an 84-character blank filler field.
                     JISYFDW(6, OUTCNT) = Space(84) '余白
 

@@ -109,7 +109,7 @@ Partial Public Class FPDCLASSjH30
                     ' レコード更新日
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     ' 合併区分
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & RS1.Item("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & RS1.Item("tb1_HCD") & " and TCD=" & RS1.Item("tb1_TCD"))).ToString("0")
                     ' 【J】＿＿＿＿＿＿＿＿＿＿＿＿＿＿＿＿＿＿＿＿＿＿＿＿＿＿＿＿＿＿＿＿＿＿＿＿＿＿＿＿＿＿
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
                     ' Signed 13-character amount: "0" or "-" followed by 12 zero-padded digits of

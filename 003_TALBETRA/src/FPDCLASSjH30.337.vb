@@ -128,7 +128,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(3, OUTCNT) = "01"
                     ' Uses the date the file is built, not the fiscal year.
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & ds("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & ds("tb1_HCD") & " and TCD=" & ds("tb1_TCD"))).ToString("0")
 
                     ' A fixed block of 84 spaces.
                     JISYFDW(6, OUTCNT) = "".PadRight(84)

@@ -123,7 +123,7 @@ Partial Public Class FPDCLASSjH30
                     ' Read once per row, so every row carries the local run date in yyMMdd form.
                     JISYFDW(4, OUTCNT) = System.DateTime.Today.ToString("yyMMdd")
                     ' This runs one lookup against 保険者マスタ for each row read.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & reader("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & reader("tb1_HCD") & " and TCD=" & reader("tb1_TCD"))).ToString("0")
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
 
                     ' Signed amounts are 13 characters: "0" or "-" followed by the absolute value

@@ -208,7 +208,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     ' Val turns a blank or non-numeric result into 0. The "0" format sets a
                     ' minimum of one digit, not a maximum.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & mftJOY07001A("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & mftJOY07001A("tb1_HCD") & " and TCD=" & mftJOY07001A("tb1_TCD"))).ToString("0")
 
                     ' Index 6 is a fixed block of 84 spaces.
                     JISYFDW(6, OUTCNT) = Space(84)

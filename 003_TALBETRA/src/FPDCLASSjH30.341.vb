@@ -163,7 +163,7 @@ Partial Public Class FPDCLASSjH30
                     ' on different days.
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")
                     ' The insurer's DIV is looked up by HCD and written as a single digit.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr_jisy01("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr_jisy01("tb1_HCD") & " and TCD=" & dr_jisy01("tb1_TCD"))).ToString("0")
                     ' Column 6 is fixed filler of 84 spaces. Columns this method does not assign
                     ' stay Nothing in the new record.
                     JISYFDW(6, OUTCNT) = New String(CChar(" "), 84)

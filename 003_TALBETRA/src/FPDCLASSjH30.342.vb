@@ -124,7 +124,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' Looks up DIV by this row's HCD. Val turns an empty or non-numeric result
                     ' into 0, and "0" prints at least one digit.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & DJOY060053_rs("tb1_HCD"))).ToString("0") 'データ識別　2014/11/14変更
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & DJOY060053_rs("tb1_HCD") & " and TCD=" & DJOY060053_rs("tb1_TCD"))).ToString("0") 'データ識別　2014/11/14変更
 
                     ' 84 spaces fill a blank area of the record.
                     JISYFDW(6, OUTCNT) = New String(CChar(Chr(32)), 84) 'ブランク

@@ -142,9 +142,9 @@ Partial Public Class FPDCLASSjH30
                     ' different days.
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")
 
-                    ' This lookup keys on HCD alone, while the query matched 保険者マスタ on both HCD
+                    ' This lookup keys on HCD and TCD, as the query matched 保険者マスタ on both HCD
                     ' and TCD. The result is written as a single digit.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader("tb1_HCD") & " and TCD=" & dbReader("tb1_TCD"))).ToString("0")
 
                     ' This field is 84 spaces of fixed filler.
                     JISYFDW(6, OUTCNT) = Space(84)

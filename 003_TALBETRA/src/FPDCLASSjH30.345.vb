@@ -196,7 +196,7 @@ Partial Public Class FPDCLASSjH30
                     '処理年月
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     '保険者区分
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & OdbcDr("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & OdbcDr("tb1_HCD") & " and TCD=" & OdbcDr("tb1_TCD"))).ToString("0")
                     '-- 空白
                     JISYFDW(6, OUTCNT) = Space(84)
                     '請求費用の額：合計　件数

@@ -145,9 +145,9 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4 ，OUTCNT) = Date.Today.ToString("yyMMdd")                                                  ' 05  ：作成年月日．．．．．．．．．．．
 
 
-                    ' The lookup filters 保険者マスタ on HCD alone, without TCD. Val then "0" reduces
+                    ' The lookup filters 保険者マスタ on HCD and TCD. Val then "0" reduces
                     ' the result to a whole number.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD"))).ToString("0")         ' 06  : 国保区分．．．．．．．．．．．             Ｎ 1
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD") & " and TCD=" & dr("tb1_TCD"))).ToString("0")         ' 06  : 国保区分．．．．．．．．．．．             Ｎ 1
                     ' Field 07 is 84 spaces.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)                                                             ' 07 ：（空白）．．．．．．．．．．．．．．．．．
 

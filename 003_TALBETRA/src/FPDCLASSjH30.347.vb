@@ -103,7 +103,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     ' Val turns an empty or non-numeric lookup result into 0. The "0" format keeps
                     ' multi-digit values whole rather than truncating them.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dc("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dc("tb1_HCD") & " and TCD=" & dc("tb1_TCD"))).ToString("0")
                     ' Fixed 84-space filler.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
                     ' Signed 13-character field: "0" or "-", then the absolute value in 12

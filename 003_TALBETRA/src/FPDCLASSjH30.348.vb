@@ -106,7 +106,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     ' Val turns an empty or non-numeric result into 0, so this field is always
                     ' written as a number.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader("tb1_HCD") & " and TCD=" & dbReader("tb1_TCD"))).ToString("0")
                     ' This field is always 84 spaces.
                     JISYFDW(6, OUTCNT) = New String(CChar(" "), 84)
                     ' Signed amounts are 13 characters: a sign character ("0" if zero or more, "-"

@@ -162,10 +162,10 @@ Partial Public Class FPDCLASSjH30
                     ' Uses the server's current date in yyMMdd form, so the same data gives a
                     ' different value on different run days.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                    '作成年月日           印字しない
-                    ' The insurer master is looked up by HCD alone, without TCD. Val yields 0 for
+                    ' The insurer master is looked up by HCD and TCD. Val yields 0 for
                     ' a result with no leading digit. Values above 9 widen this one-character
                     ' field.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs1.Item("tb1_HCD"))).ToString("0")           '帳票区分    印字しない  2014 必要
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs1.Item("tb1_HCD") & " and TCD=" & rs1.Item("tb1_TCD"))).ToString("0")           '帳票区分    印字しない  2014 必要
                     ' The reserved area is always 84 spaces.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)                              '予備    印字しない
 

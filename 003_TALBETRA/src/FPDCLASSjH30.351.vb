@@ -153,7 +153,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                '作成日付
                     ' Val turns non-numeric text into 0, and the result is written as at least one
                     ' digit.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & tb1("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & tb1("tb1_HCD") & " and TCD=" & tb1("tb1_TCD"))).ToString("0")
                     ' Eighty-four spaces are reserved in this field.
                     JISYFDW(6, OUTCNT) = Space(84)              '予備    
 

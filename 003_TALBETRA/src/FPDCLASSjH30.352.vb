@@ -151,9 +151,9 @@ Partial Public Class FPDCLASSjH30
                     ' Taken from the clock at run time, so the same data yields a different value
                     ' on another day.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")   '更新日
-                    ' Looked up by HCD alone, without TCD. Format "0" gives at least one digit
+                    ' Looked up by HCD and TCD. Format "0" gives at least one digit
                     ' with no padding.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & r("tb1_HCD"))).ToString("0") '平成　昭和区分及び年度
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & r("tb1_HCD") & " and TCD=" & r("tb1_TCD"))).ToString("0") '平成　昭和区分及び年度
                     ' Amounts below are a sign character ("0" or "-") followed by 12 zero-padded
                     ' digits of the absolute value. 1234 → "0000000001234" and -50 →
                     ' "-000000000050". Fractions are rounded off. Values above 12 digits make the

@@ -95,7 +95,7 @@ Partial Public Class FPDCLASSjH30
                     '5:作成日付
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     '6:区分コ−ド
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & cmdDb06011103.Item("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & cmdDb06011103.Item("tb1_HCD") & " and TCD=" & cmdDb06011103.Item("tb1_TCD"))).ToString("0")
                     '7:変更予定　←　事業から変更
                     JISYFDW(6, OUTCNT) = Space(84)     'FILLER
                     '9:款計第２号被保険者数 8:款計第１号被保険者数

@@ -94,9 +94,9 @@ Partial Public Class FPDCLASSjH30
                     ' The run date goes into every row, so the same data gives different output on
                     ' different days.
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")
-                    ' The category comes from the insurer master, looked up by HCD alone, and is
+                    ' The category comes from the insurer master, looked up by HCD and TCD, and is
                     ' written as one digit.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & odrj("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & odrj("tb1_HCD") & " and TCD=" & odrj("tb1_TCD"))).ToString("0")
                     ' Field 6 is always 84 spaces of filler.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
 

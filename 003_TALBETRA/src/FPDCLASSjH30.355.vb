@@ -147,8 +147,8 @@ Partial Public Class FPDCLASSjH30
                     ' This is the run date, so the same data gives different output on different
                     ' days.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd") '現在日付
-                    ' The scoring category is looked up in 保険者マスタ by HCD alone.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr11("tb1_HCD"))).ToString("0") '点数設定区分
+                    ' The scoring category is looked up in 保険者マスタ by HCD and TCD.
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr11("tb1_HCD") & " and TCD=" & dr11("tb1_TCD"))).ToString("0") '点数設定区分
                     ' Field 6 is 84 spaces. Fields 7 to 76 are not set by this method and stay
                     ' Nothing.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84) '空白

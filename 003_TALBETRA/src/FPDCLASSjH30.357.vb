@@ -85,7 +85,7 @@ Partial Public Class FPDCLASSjH30
                     ' The division is looked up per row from the insurer master by HCD. Val turns
                     ' a non-numeric result into 0. The "0" format gives one digit for 0 to 9 and
                     ' more for larger values.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & com1_READER.Item("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & com1_READER.Item("tb1_HCD") & " and TCD=" & com1_READER.Item("tb1_TCD"))).ToString("0")
                     ' Field 6 holds 84 spaces. Fields 7 to 76 are left unset by this method.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
                     ' Fields 77 to 100 follow the column order of the select. Each amount gets a

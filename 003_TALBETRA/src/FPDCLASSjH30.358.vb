@@ -144,7 +144,7 @@ Partial Public Class FPDCLASSjH30
                     '5.作成年月日
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     'データ区分
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader("tb1_HCD") & " and TCD=" & dbReader("tb1_TCD"))).ToString("0")
                     ' Slot 6 is a blank filler of 84 characters. Slots 7 to 76 are not set here.
                     JISYFDW(6, OUTCNT) = Space(84)
 

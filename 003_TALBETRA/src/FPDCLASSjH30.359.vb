@@ -117,7 +117,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(2, OUTCNT) = Val(wkDr.Item("tb1_HCD")).ToString("000")
                     JISYFDW(3, OUTCNT) = "10"
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & wkDr.Item("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & wkDr.Item("tb1_HCD") & " and TCD=" & wkDr.Item("tb1_TCD"))).ToString("0")
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
                     JISYFDW(77, OUTCNT) = If(wkDr.Item("tb1_J2621") >= 0,
                                                     "0" & (System.Math.Abs(Decimal.Parse(wkDr.Item("tb1_J2621")))).ToString("000000000000"),

@@ -134,7 +134,7 @@ Partial Public Class FPDCLASSjH30
                     ' The creation date is the run day, not a database value.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")           '作成年月日
                     ' Looked up once per row and written as a single digit.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & OdrReader("tb1_HCD"))).ToString("0")    '事業者区分
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & OdrReader("tb1_HCD") & " and TCD=" & OdrReader("tb1_TCD"))).ToString("0")    '事業者区分
 
                     ' Fixed 84-space filler that keeps the later fields in position.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)                                    '空白（開発用）

@@ -103,9 +103,9 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(3, OUTCNT) = "12" '様式番号
                     ' The report date is the run date as yyMMdd, not a value from the table.
                     JISYFDW(4, OUTCNT) = CDate(Date.Today).ToString("yyMMdd") '報告年月日
-                    ' The lookup filters 保険者マスタ on HCD alone, not TCD, and keeps one digit from
+                    ' The lookup filters 保険者マスタ on HCD and TCD, and keeps one digit from
                     ' Val of the result.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & RS1("tb1_HCD"))).ToString("0") '区分
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & RS1("tb1_HCD") & " and TCD=" & RS1("tb1_TCD"))).ToString("0") '区分
                     ' Field 6 is 84 spaces. Fields 7 to 76 are not set here and stay Nothing.
                     JISYFDW(6, OUTCNT) = Space(84) 'NULL(84byte)
 

@@ -154,8 +154,8 @@ Partial Public Class FPDCLASSjH30
                     ' This is the run date, so the same data gives a different field on another
                     ' day.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    ' DIV is looked up by HCD alone, without TCD.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & READER1.Item("tb1_HCD"))).ToString("0")
+                    ' DIV is looked up by HCD and TCD.
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & READER1.Item("tb1_HCD") & " and TCD=" & READER1.Item("tb1_TCD"))).ToString("0")
 
                     ' Field 6 is filled with 84 blanks.
                     JISYFDW(6, OUTCNT) = Space(84)

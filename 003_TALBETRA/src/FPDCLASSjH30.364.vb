@@ -110,7 +110,7 @@ Partial Public Class FPDCLASSjH30
                     ' Every row of one run carries the local creation date as yyMMdd.
                     JISYFDW(4, OUTCNT) = System.DateTime.Today.ToString("yyMMdd")
                     ' The "0" format gives one digit for 0 to 9 but does not cut larger values.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & ToSqlNumber(rsR.Item("tb1_HCD").ToString))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & ToSqlNumber(rsR.Item("tb1_HCD").ToString) & " and TCD=" & ToSqlNumber(rsR.Item("tb1_TCD").ToString))).ToString("0")
                     ' This is a blank filler of 84 characters in the header part.
                     JISYFDW(6, OUTCNT) = Space(84)
                     '-------------------------------------------------------

@@ -149,7 +149,7 @@ Partial Public Class FPDCLASSjH30
                     ' Creation date of the record, not the fiscal year.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     ' Val turns an empty or non-numeric lookup result into "0".
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & OdrR("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & OdrR("tb1_HCD") & " and TCD=" & OdrR("tb1_TCD"))).ToString("0")
                     ' Filler of 84 spaces.
                     JISYFDW(6, OUTCNT) = New String(CChar(" "), 84)
 

@@ -111,7 +111,7 @@ Partial Public Class FPDCLASSjH30
                     Dim YYMMDD As Date = dbrJ("tb1_NENDO")
                     ' A result of "0" is taken to mean no OLDHCD, and the record's own HCD is then
                     ' used as the insurer number.
-                    Dim HOSNAME As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & dbrJ("tb1_HCD"))
+                    Dim HOSNAME As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & dbrJ("tb1_HCD") & " and TCD=" & dbrJ("tb1_TCD"))
                     If HOSNAME = "0" Then
                         HOSNAME = ""
                     End If
@@ -128,7 +128,7 @@ Partial Public Class FPDCLASSjH30
                     ' The creation date is the run day, not a value from the data.
                     sOUT &= System.DateTime.Today.ToString("yyMMdd")         'パッチNO反映
                     ' One digit; a DIV of 10 or more would widen the header.
-                    sOUT &= Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbrJ("tb1_HCD"))).ToString("0")
+                    sOUT &= Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbrJ("tb1_HCD") & " and TCD=" & dbrJ("tb1_TCD"))).ToString("0")
                     sOUT &= New String(" "c, 84)
                     ' Pads the text field with spaces to 10 when LenB reports less than 10. Longer
                     ' values are written whole, so the data must already fit in 10.

@@ -126,9 +126,9 @@ Partial Public Class FPDCLASSjH30
 						JISYFDW(3, OUTCNT) = "01"
 						' Today's date goes into every record, so output differs between run days.
 						JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-						' The insurer master is looked up by insurer number alone and written as
+						' The insurer master is looked up by insurer and prefecture codes and written as
 						' one digit.
-						JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & Rs.Item("tb1_HCD"))).ToString("0")
+						JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & Rs.Item("tb1_HCD") & " and TCD=" & Rs.Item("tb1_TCD"))).ToString("0")
 						' Slots 7 to 46 are never assigned and stay Nothing.
 						JISYFDW(6, OUTCNT) = New String(" "c, 84)
 						' Amount fields are 13 characters: a sign character ("0" or "-") then the

@@ -129,8 +129,8 @@ Partial Public Class FPDCLASSjH30
                     ' This is the run date, so identical data produces different output on
                     ' different days.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    ' The insurer master is looked up by HCD only, without TCD.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & cn("tb1_HCD"))).ToString("0")
+                    ' The insurer master is looked up by HCD and TCD.
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & cn("tb1_HCD") & " and TCD=" & cn("tb1_TCD"))).ToString("0")
 
                     ' Field 6 is a blank filler of 84 characters.
                     JISYFDW(6, OUTCNT) = Space(84)

@@ -91,7 +91,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = System.DateTime.Today.ToString("yyMMdd")
                     ' The "0" format gives at least one digit. A DIV of 10 or more writes two
                     ' characters and widens the record.
-                    JISYFDW(5, OUTCNT) = (Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader("tb1_HCD"))).ToString("0"))
+                    JISYFDW(5, OUTCNT) = (Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader("tb1_HCD") & " and TCD=" & dbReader("tb1_TCD"))).ToString("0"))
                     ' Field slots are set out of numeric order; the index alone decides the
                     ' position. Slots 7–46, 54–76 and 108–200 are never set here, so they stay
                     ' Nothing for this record.

@@ -115,8 +115,8 @@ Partial Public Class FPDCLASSjH30
                     ' Running again on another day changes this field.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                                             '調査年月  F 6 --------
                     ' The data identification digit is the insurer's DIV in 保険者マスタ, looked up by
-                    ' HCD alone without TCD.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & SqlNumber2(Jdr.Item("tb1_HCD").ToString()))).ToString("0")     'データ識別番号  F 1 
+                    ' HCD and TCD.
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & SqlNumber2(Jdr.Item("tb1_HCD").ToString()) & " and TCD=" & SqlNumber2(Jdr.Item("tb1_TCD").ToString()))).ToString("0")     'データ識別番号  F 1 
                     ' Slots 7 to 76 are not written here, so they stay Nothing for the new row.
                     JISYFDW(6, OUTCNT) = Space(84)
 

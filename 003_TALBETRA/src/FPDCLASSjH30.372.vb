@@ -109,7 +109,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' The payer category comes from the master lookup. If it yields nothing
                     ' numeric, Val gives 0 and the field is "0".
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & DB_READ("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & DB_READ("tb1_HCD") & " and TCD=" & DB_READ("tb1_TCD"))).ToString("0")
 
                     ' Field 6 is 84 spaces. Columns 7 to 76 are not set by this method.
                     JISYFDW(6, OUTCNT) = New String(" ", 84) 'データなし

@@ -121,7 +121,7 @@ Partial Public Class FPDCLASSjH30
                     'ファイル項目 35~40:作成年月日 
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     'ファイル項目 10:集計区分 
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & RS("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & RS("tb1_HCD") & " and TCD=" & RS("tb1_TCD"))).ToString("0")
                     '予備(空白)
                     JISYFDW(6, OUTCNT) = Space(84)
 

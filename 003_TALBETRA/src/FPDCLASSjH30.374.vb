@@ -95,9 +95,9 @@ Partial Public Class FPDCLASSjH30
                     ' Today's date at run time, so output for the same data differs from day to
                     ' day.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd") ' データ取込日
-                    ' The lookup is keyed by HCD alone. Format "0" gives one character only for
+                    ' The lookup is keyed by HCD and TCD. Format "0" gives one character only for
                     ' values 0 to 9.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & insRec("tb1_HCD"))).ToString("0") '法別番号
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & insRec("tb1_HCD") & " and TCD=" & insRec("tb1_TCD"))).ToString("0") '法別番号
                     ' Filler of 84 spaces. Slots 7 to 76 are not set by this method.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
 

@@ -115,9 +115,9 @@ Partial Public Class FPDCLASSjH30
                     ' The survey date is the run date, not a value from the table, so reruns on
                     ' different days give different records.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                                                          '調査対象年月日
-                    ' This lookup is keyed on HCD alone. Val turns an empty or non-numeric result
+                    ' This lookup is keyed on HCD and TCD. Val turns an empty or non-numeric result
                     ' into 0.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & EUC_DR("tb1_HCD"))).ToString("0")                                '保険者区分
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & EUC_DR("tb1_HCD") & " and TCD=" & EUC_DR("tb1_TCD"))).ToString("0")                                '保険者区分
                     ' Filler of 84 spaces. Fields not set by this method stay Nothing in new rows.
                     JISYFDW(6, OUTCNT) = New String(CChar(" "), 84)                                                             '空白
                     ' A sign character plus twelve digits makes 13 characters: 42 gives

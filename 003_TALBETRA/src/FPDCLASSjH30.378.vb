@@ -152,7 +152,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd") '送信年月日7082800
                     ' Val turns non-numeric or empty text into 0, so a class that cannot be read
                     ' is written "0".
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & re0("tb1_HCD"))).ToString("0")                        '集計区分
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & re0("tb1_HCD") & " and TCD=" & re0("tb1_TCD"))).ToString("0")                        '集計区分
                     ' The 84 blanks fill the space between the header fields and the data fields.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)                 'ブランク（84桁）
 

@@ -110,7 +110,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(2, OUTCNT) = Val(myReader("tb1_HCD")).ToString("000")                   '09
                     JISYFDW(3, OUTCNT) = "02"                                                       '11
                     JISYFDW(4, OUTCNT) = System.DateTime.Today.ToString("yyMMdd")                   '12
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", ("HCD=" & myReader("tb1_HCD")))).ToString("0")   '18
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", ("HCD=" & myReader("tb1_HCD") & " and TCD=" & myReader("tb1_TCD")))).ToString("0")   '18
                     JISYFDW(6, OUTCNT) = Space(84)
 
                     '2021        L=12 	転入時,外傷,不明等に係る拠出金見込額	1 0000 0000 0000

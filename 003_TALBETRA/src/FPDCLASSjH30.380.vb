@@ -112,8 +112,8 @@ Partial Public Class FPDCLASSjH30
                     ' This is the run date, not a data date, so the same data yields different
                     ' records on different days.
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")
-                    ' DIV is looked up by HCD alone and written with at least one digit.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & OdbcReader("tb1_HCD"))).ToString("0")
+                    ' DIV is looked up by HCD and TCD and written with at least one digit.
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & OdbcReader("tb1_HCD") & " and TCD=" & OdbcReader("tb1_TCD"))).ToString("0")
                     ' Fixed 84-space filler.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
 

@@ -106,7 +106,7 @@ Partial Public Class FPDCLASSjH30
                     ' different records.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")               '作成年月日
                     ' This looks up each row separately. Val makes a non-numeric result "0".
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & JDB("tb1_HCD"))).ToString("0")  '国保区分
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & JDB("tb1_HCD") & " and TCD=" & JDB("tb1_TCD"))).ToString("0")  '国保区分
                     ' Fixed 84-space filler. Its width belongs to the record layout.
                     JISYFDW(6, OUTCNT) = Space(84)
 

@@ -96,7 +96,7 @@ Partial Public Class FPDCLASSjH30
                     strNENDO = CDate(OdrDR("tb1_NENDO"))
 
                     ' 2011/05/13　経過年数が0年の場合設定されていない旧保険者番号にて出力されているため0の場合旧保険者番号を空とする
-                    Dim strBuDf As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & OdrDR("tb1_HCD"))
+                    Dim strBuDf As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & OdrDR("tb1_HCD") & " and TCD=" & OdrDR("tb1_TCD"))
                     If strBuDf = "0" Then
                         strBuDf = ""
                     End If
@@ -115,7 +115,7 @@ Partial Public Class FPDCLASSjH30
                                 Val(OdrDR("tb1_TCD")).ToString("00") & Val(str保険者番号).ToString("000") &
                                 "01" &
                                 System.DateTime.Today.ToString("yyMMdd") &
-                                Val(Refer2("保険者マスタ", "DIV", "HCD=" & OdrDR("tb1_HCD"))).ToString("0") &
+                                Val(Refer2("保険者マスタ", "DIV", "HCD=" & OdrDR("tb1_HCD") & " and TCD=" & OdrDR("tb1_TCD"))).ToString("0") &
                                 New String(" ", 84)
 
 

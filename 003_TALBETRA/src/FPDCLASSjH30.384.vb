@@ -138,7 +138,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")
                     ' This is a one-digit insurer class. Val gives 0 when the lookup result is not
                     ' numeric.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr1("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr1("tb1_HCD") & " and TCD=" & dr1("tb1_TCD"))).ToString("0")
                     ' These 84 spaces fill the record up to the amount fields.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
 

@@ -81,7 +81,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(2, OUTCNT) = Val(sdr("tb1_HCD")).ToString("000")
                     JISYFDW(3, OUTCNT) = "03"
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & sdr("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & sdr("tb1_HCD") & " and TCD=" & sdr("tb1_TCD"))).ToString("0")
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
                     ' Pads with spaces to 10 bytes as LenB counts them, not characters. Values of
                     ' 10 bytes or more are kept unchanged.

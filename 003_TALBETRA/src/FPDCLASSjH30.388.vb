@@ -169,7 +169,7 @@ Partial Public Class FPDCLASSjH30
                     '5.作成年月日                6
                     JISYFDW(4, OUTCNT) = Date.Today().ToString("yyMMdd")
                     '6.作成担当者                1
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD") & " and TCD=" & dr("tb1_TCD"))).ToString("0")
                     '7.予備                      84
                     JISYFDW(6, OUTCNT) = Space(84)
                     '9.AA･KA           13

@@ -200,9 +200,9 @@ Partial Public Class FPDCLASSjH30
                     ' The record carries the run date, so the same data gives different records on
                     ' different days.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    ' This lookup is keyed on HCD alone, while the query matches HCD together with
+                    ' This lookup is keyed on HCD and TCD, as the query matches HCD together with
                     ' TCD. The result is written as a single digit.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dataR("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dataR("tb1_HCD") & " and TCD=" & dataR("tb1_TCD"))).ToString("0")
 
 
                     ' 84 spaces are kept as a reserved area of the record.

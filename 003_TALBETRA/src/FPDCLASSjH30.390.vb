@@ -51,7 +51,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(2, OUTCNT) = Val(OdbcReader("tb1_HCD")).ToString("000")
                     JISYFDW(3, OUTCNT) = "06"
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & OdbcReader("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & OdbcReader("tb1_HCD") & " and TCD=" & OdbcReader("tb1_TCD"))).ToString("0")
                     JISYFDW(6, OUTCNT) = Space(84)
                     JISYFDW(77, OUTCNT) = If(OdbcReader("tb1_J4201") >= 0, "0" & Math.Abs(Decimal.Parse(OdbcReader("tb1_J4201"))).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(OdbcReader("tb1_J4201"))).ToString("000000000000"))
                     JISYFDW(78, OUTCNT) = If(OdbcReader("tb1_J4202") >= 0, "0" & Math.Abs(Decimal.Parse(OdbcReader("tb1_J4202"))).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(OdbcReader("tb1_J4202"))).ToString("000000000000"))

@@ -104,7 +104,7 @@ Partial Public Class FPDCLASSjH30
                     ' The creation date is the day of the run, so output differs between days for
                     ' the same data.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD") & " and TCD=" & rs("tb1_TCD"))).ToString("0")
                     ' Field 6 is a filler of 84 spaces.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
                     ' An amount is a sign character ("0" for zero or positive, "-" for negative)

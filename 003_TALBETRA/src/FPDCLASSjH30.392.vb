@@ -165,9 +165,9 @@ Partial Public Class FPDCLASSjH30     '２０２１．０１　チェック
                     ' This is the run date, not a date from the data. Exporting the same data on a
                     ' different day changes this field.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                           '作成年月日('YYMMDD')
-                    ' The business division is looked up by insurer code only. A non-numeric
+                    ' The business division is looked up by insurer and prefecture code. A non-numeric
                     ' result becomes "0" through Val.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & reader.Item("tb1_HCD"))).ToString("0")  '事業区分
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & reader.Item("tb1_HCD") & " and TCD=" & reader.Item("tb1_TCD"))).ToString("0")  '事業区分
 
                     ' Filler of 84 spaces toward the record length given in the comment.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)  '空白(レコード長を200に合わす)

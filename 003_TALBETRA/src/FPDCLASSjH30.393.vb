@@ -111,7 +111,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today().ToString("yyMMdd")
                     ' Val turns an empty or non-numeric lookup result into 0, so the field is
                     ' always at least one digit.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader("tb1_HCD") & " and TCD=" & dbReader("tb1_TCD"))).ToString("0")
                     ' This is 84 spaces of filler.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
                     ' Signed amounts are 13 characters: a sign ("0" for zero or more, "-" for

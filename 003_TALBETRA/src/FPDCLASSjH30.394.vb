@@ -154,10 +154,10 @@ Partial Public Class FPDCLASSjH30
                     ' on another day.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd") 'データ作成日-システム日付
 
-                    ' The lookup key is the insurer number only. Val turns an empty or non-numeric
+                    ' The lookup key is the insurer and prefecture code. Val turns an empty or non-numeric
                     ' result into "0", and the format "0" does not cut values of more than one
                     ' digit.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & RS.Item("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & RS.Item("tb1_HCD") & " and TCD=" & RS.Item("tb1_TCD"))).ToString("0")
 
                     ' A filler of 84 spaces keeps the positions after it fixed.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)    '予備

@@ -123,7 +123,7 @@ Partial Public Class FPDCLASSjH30
                     dateTmp = dr1("tb1_NENDO")
 
                     Dim W_OLDHCD As String = Refer("保険者マスタ",
-                                                "OLDHCD", "HCD=" & dr1("tb1_HCD"))
+                                                "OLDHCD", "HCD=" & dr1("tb1_HCD") & " and TCD=" & dr1("tb1_TCD"))
 
                     'OLDHCDが0なら変換しない
                     If W_OLDHCD = "0" Then
@@ -153,7 +153,7 @@ Partial Public Class FPDCLASSjH30
                     '連番
                     WW_LINEstr = WW_LINEstr & Val(Refer2("保険者マスタ",
                                                      "DIV",
-                                                     "HCD=" & dr1("tb1_HCD"))).ToString("0")
+                                                     "HCD=" & dr1("tb1_HCD") & " and TCD=" & dr1("tb1_TCD"))).ToString("0")
 
                     'スペース(84)
                     WW_LINEstr = WW_LINEstr & StrDup(84, " ")

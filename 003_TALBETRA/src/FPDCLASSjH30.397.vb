@@ -96,7 +96,7 @@ Partial Public Class FPDCLASSjH30
 
                     '被保険者旧番号参照
 
-                    Dim 参照HCD As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & readTable("tb1_HCD"))
+                    Dim 参照HCD As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & readTable("tb1_HCD") & " and TCD=" & readTable("tb1_TCD"))
                     ' An old number of "0" means there is no old number. It is cleared so the
                     ' current HCD is used instead.
                     If 参照HCD = "0" Then
@@ -117,7 +117,7 @@ Partial Public Class FPDCLASSjH30
                     SQL += "01"
                     ' This stamps the run day, not the record's year.
                     SQL += System.DateTime.Today.ToString("yyMMdd")
-                    SQL += Val(Refer2("保険者マスタ", "DIV", "HCD=" & readTable("tb1_HCD"))).ToString("0")
+                    SQL += Val(Refer2("保険者マスタ", "DIV", "HCD=" & readTable("tb1_HCD") & " and TCD=" & readTable("tb1_TCD"))).ToString("0")
                     SQL += StrDup(84, Chr(32))
 
 

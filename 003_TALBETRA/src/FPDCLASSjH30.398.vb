@@ -218,9 +218,9 @@ Partial Public Class FPDCLASSjH30
                     Dim DataNENDO As String = DateTime.Parse(dr_cmp("tb1_NENDO")).ToString("yy")
                     '都道府県番号
                     Dim DataTCD As String = Val(dr_cmp("tb1_TCD")).ToString("00")
-                    ' The old insurer number is looked up by HCD alone, not by TCD, and the HCD
+                    ' The old insurer number is looked up by HCD and TCD, and the HCD
                     ' value is put into the condition unquoted.
-                    Dim DataHCDOLD As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & dr_cmp("tb1_HCD"))
+                    Dim DataHCDOLD As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & dr_cmp("tb1_HCD") & " and TCD=" & dr_cmp("tb1_TCD"))
                     ' A value of "0" counts as no old number, the same as an empty result.
                     If DataHCDOLD = "0" Then
                         DataHCDOLD = ""
@@ -240,9 +240,9 @@ Partial Public Class FPDCLASSjH30
                     ' This is the date of the run, as six digits in yyMMdd form. It is read once
                     ' per row, so rows written on either side of midnight carry different dates.
                     Dim DataDate As String = Date.Today.ToString("yyMMdd")
-                    ' DIV is also looked up by HCD alone. Val with format "0" gives one digit, so
+                    ' DIV is also looked up by HCD and TCD. Val with format "0" gives one digit, so
                     ' a DIV of 10 or more widens the key by a character.
-                    Dim DataDIV As String = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr_cmp("tb1_HCD"))).ToString("0")
+                    Dim DataDIV As String = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr_cmp("tb1_HCD") & " and TCD=" & dr_cmp("tb1_TCD"))).ToString("0")
                     Dim DataKIRI As Decimal
                     ' These ranges test the current HCD, not the old number written to the file.
                     If dr_cmp("tb1_HCD") >= 1 And dr_cmp("tb1_HCD") <= 299 Then
@@ -283,7 +283,7 @@ Partial Public Class FPDCLASSjH30
                     '処理年月日(半角数字(６桁))
                     OUTtxt = OUTtxt & Date.Today.ToString("yyMMdd")
                     '入力区分(半角数字(１桁))
-                    OUTtxt = OUTtxt & Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr_cmp("tb1_HCD"))).ToString("0")
+                    OUTtxt = OUTtxt & Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr_cmp("tb1_HCD") & " and TCD=" & dr_cmp("tb1_TCD"))).ToString("0")
                     '空白(半角空白(８４桁))
                     OUTtxt = OUTtxt & Space(84)
                     '労災

@@ -239,7 +239,7 @@ Partial Public Class FPDCLASSjH30
                     ' widens the field.
                     strTCD = Val(dr("tb1_TCD")).ToString("00")
                     '### 2022/10/31 令和4年度対応 要配慮者対応 突合リスト作成 調整用 ------------------------------- START
-                    strOLDHCD = Refer("保険者マスタ", "OLDHCD", "HCD=" & dr("tb1_HCD"))
+                    strOLDHCD = Refer("保険者マスタ", "OLDHCD", "HCD=" & dr("tb1_HCD") & " and TCD=" & dr("tb1_TCD"))
 
                     ' A former number of "0" is treated as none, so the current HCD is written.
                     If strOLDHCD = "0" Then
@@ -256,7 +256,7 @@ Partial Public Class FPDCLASSjH30
                     strSakuseiDate = Date.Today.ToString("yyMMdd")
                     ' Written as one digit; a DIV of 10 or more widens the field and shifts the
                     ' rest of the record.
-                    strDiv = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD"))).ToString("0")
+                    strDiv = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD") & " and TCD=" & dr("tb1_TCD"))).ToString("0")
 
                     ' This is the rate for the row's fiscal year with 区分コード 13, scaled by 10^8 so
                     ' that eight decimal places survive the integer format below. Example:
@@ -276,7 +276,7 @@ Partial Public Class FPDCLASSjH30
                     ' key layout.
                     buf += "01"     'strHOU
                     buf += Date.Today.ToString("yyMMdd")     'strSakuseiDate
-                    buf += Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD"))).ToString("0")                   'strDiv
+                    buf += Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD") & " and TCD=" & dr("tb1_TCD"))).ToString("0")                   'strDiv
                     ' The key fields take 16 characters (2+2+3+2+6+1). These 84 spaces make the
                     ' data area of every record start at column 101.
                     buf += Space(84)

@@ -543,9 +543,9 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(3, OUTCNT) = "01"                                               '　　　　データ区分  ９(2)
                     ' Today's date is read again for each record, not once per run.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                      '　　　　データ作成年月日  9(6)
-                    ' The insurer master is keyed on HCD only here. Val turns a non-numeric lookup
+                    ' The insurer master is keyed on HCD and TCD here. Val turns a non-numeric lookup
                     ' result into 0, which formats as "0".
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr.Item("tb1_HCD"))).ToString("0")          '　　　　サービス提供地域区分(DIV)  9(1)
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr.Item("tb1_HCD") & " and TCD=" & dr.Item("tb1_TCD"))).ToString("0")          '　　　　サービス提供地域区分(DIV)  9(1)
                     ' Slot 6 is always 84 spaces.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
                     ' Signed amount fields are 13 characters wide. They start with "0" for zero or

@@ -368,7 +368,7 @@ Partial Public Class FPDCLASSjH30
                         JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                         ' The lookup result passes through Val, so a non-numeric result becomes
                         ' "0". A value of 10 or more gives two characters instead of one.
-                        JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & .Item("tb1_HCD"))).ToString("0")
+                        JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & .Item("tb1_HCD") & " and TCD=" & .Item("tb1_TCD"))).ToString("0")
                         JISYFDW(6, OUTCNT) = Space(84)
 
                         ' Names are padded on the right to a LenB of 10. A name already 10 or

@@ -310,9 +310,9 @@ Partial Public Class FPDCLASSjH30
                     ' This is the run date, not data, so rerunning on another day changes the
                     ' field.
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")
-                    ' This lookup uses HCD alone, not TCD, and is written as one digit. A value of
+                    ' This lookup uses HCD and TCD, and is written as one digit. A value of
                     ' 10 or more widens the field.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & Jcmd("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & Jcmd("tb1_HCD") & " and TCD=" & Jcmd("tb1_TCD"))).ToString("0")
                     ' 84 spaces of filler.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
                     ' Pads J0001 with spaces to 10 as measured by LenB. Longer values are kept

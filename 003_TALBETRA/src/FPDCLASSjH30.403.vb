@@ -259,7 +259,7 @@ Partial Public Class FPDCLASSjH30
                     '学際コード
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")
                     '保険者台帳区分
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & OdrSql.Item("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & OdrSql.Item("tb1_HCD") & " and TCD=" & OdrSql.Item("tb1_TCD"))).ToString("0")
                     '予備
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
                     ''データフィールド 1

@@ -319,7 +319,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' Val turns a non-numeric lookup result into 0. The "0" format writes at least
                     ' one digit.
-                    JISYFDW(5, OUTCNT) = (Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader("tb1_HCD")))).ToString("0") '00導入形態
+                    JISYFDW(5, OUTCNT) = (Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader("tb1_HCD") & " and TCD=" & dbReader("tb1_TCD")))).ToString("0") '00導入形態
 
                     ' This is a fixed filler of 84 spaces.
                     JISYFDW(6, OUTCNT) = Space(84) '01メンバー用

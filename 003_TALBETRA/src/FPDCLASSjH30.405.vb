@@ -351,7 +351,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd") 'H29.01.18
                     ' Val yields 0 for text that does not begin with a digit. The "0" format gives
                     ' at least one digit and does not cap the width.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD"))).ToString("0") 'H29.01.18
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD") & " and TCD=" & rs("tb1_TCD"))).ToString("0") 'H29.01.18
 
                     ' Column 6 is a fixed filler of 84 spaces.
                     JISYFDW(6, OUTCNT) = Space(84) '7		AN(84)	空白とする

@@ -277,7 +277,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     ' Val turns an empty or non-numeric lookup result into 0, so this field is
                     ' always at least "0".
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs1("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs1("tb1_HCD") & " and TCD=" & rs1("tb1_TCD"))).ToString("0")
                     ' 84 spaces fill this fixed-width area.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)        ' 予備
 

@@ -165,7 +165,7 @@ Partial Public Class FPDCLASSjH30
                     '//5.CSV作成日付
                     JISYFDW(4, OUTCNT) = System.DateTime.Today.ToString("yyMMdd")
                     '//6.共済組合分類
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & cn1("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & cn1("tb1_HCD") & " and TCD=" & cn1("tb1_TCD"))).ToString("0")
                     '//7.（予備）
                     JISYFDW(6, OUTCNT) = New String(CChar(" "), 84)
                     '//48.金額_事業所数 -> tb1.J0001

@@ -341,7 +341,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd") 'データ(出力日付)()
                     ' Val turns the looked-up DIV into a number written with at least one digit,
                     ' so text without leading digits is written as "0".
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & readDr("tb1_HCD"))).ToString("0")  'データ（【報告】（突合）報告は対象にする）()予備
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & readDr("tb1_HCD") & " and TCD=" & readDr("tb1_TCD"))).ToString("0")  'データ（【報告】（突合）報告は対象にする）()予備
 
                     'データ(予備)
                     JISYFDW(6, OUTCNT) = New String(" ", 84)

@@ -497,7 +497,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
 
                     '区分
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & OdrData("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & OdrData("tb1_HCD") & " and TCD=" & OdrData("tb1_TCD"))).ToString("0")
 
                     'フィラー（７）
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)

@@ -165,7 +165,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(3, OUTCNT) = "12"       '項目
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     ' Single-digit format. A DIV of 10 or more would widen the field.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rsj("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rsj("tb1_HCD") & " and TCD=" & rsj("tb1_TCD"))).ToString("0")
                     ' This is an 84-space filler. The slots between the set indexes stay Nothing.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
 

@@ -178,7 +178,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(3, OUTCNT) = "13" '共通化項目レコード識別
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     ' Val of an empty result is 0, which is written as "0".
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD") & " and TCD=" & rs("tb1_TCD"))).ToString("0")
                     JISYFDW(6, OUTCNT) = Space(84)
                     ' Field 77 starts as Nothing and is built by concatenation, for example flags
                     ' 1, then eleven 0s, give "100000000000".

@@ -233,7 +233,7 @@ Partial Public Class FPDCLASSjH30
                     ' An insurer whose master row has an old number is written under that old
                     ' number. An OLDHCD of "0" counts as none, and the current HCD is used. The
                     ' lookup itself filters on the current HCD.
-                    Dim oldhcd As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & dbReader("tb1_HCD"))
+                    Dim oldhcd As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & dbReader("tb1_HCD") & " and TCD=" & dbReader("tb1_TCD"))
                     If oldhcd = "0" Then
                         oldhcd = ""
                     End If
@@ -255,7 +255,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' One digit taken from the insurer master's DIV. Val turns non-numeric text
                     ' into 0.
-                    Dim kanji As String = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader("tb1_HCD"))).ToString("0")                    '漢字区分（1:JIS漢字 2：その他）
+                    Dim kanji As String = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader("tb1_HCD") & " and TCD=" & dbReader("tb1_TCD"))).ToString("0")                    '漢字区分（1:JIS漢字 2：その他）
 
                     ' The rate for the row's own year with 区分コード 13 is scaled by 10^8 and kept as
                     ' text, which gives it eight implied decimal places: a rate of 0.0123 becomes
@@ -276,7 +276,7 @@ Partial Public Class FPDCLASSjH30
                 strRec = strRec & Val(hcd).ToString("000")
                 strRec = strRec & "01"
                 strRec = strRec & Date.Today.ToString("yyMMdd")                                                                                 '処理年月日
-                strRec = strRec & Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader("tb1_HCD"))).ToString("0")                        '漢字区分（1:JIS漢字 2：その他）
+                strRec = strRec & Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader("tb1_HCD") & " and TCD=" & dbReader("tb1_TCD"))).ToString("0")                        '漢字区分（1:JIS漢字 2：その他）
                 strRec = strRec & Space(84)                                                                         '予備
                 ' The K0811 text is compared and parsed as a number. Zero takes the "0" sign, like
                 ' any positive value.

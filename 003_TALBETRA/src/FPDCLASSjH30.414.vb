@@ -471,7 +471,7 @@ Partial Public Class FPDCLASSjH30
                     '計算日
                     JISYFDW(04, OUTCNT) = DateTime.Today.ToString("yyMMdd")
                     '保険者区分
-                    JISYFDW(05, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dtrRec.Item("tb1_HCD"))).ToString("0")
+                    JISYFDW(05, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dtrRec.Item("tb1_HCD") & " and TCD=" & dtrRec.Item("tb1_TCD"))).ToString("0")
 
                     'フィラーエリア
                     JISYFDW(06, OUTCNT) = New String(" ", 84)

@@ -291,7 +291,7 @@ Partial Public Class FPDCLASSjH30
                     '' 5.作成年月日
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     '' 6.保険者区分	
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & HIHO_TBL("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & HIHO_TBL("tb1_HCD") & " and TCD=" & HIHO_TBL("tb1_TCD"))).ToString("0")
                     '' 7.空白
                     JISYFDW(6, OUTCNT) = Space(84)
 

@@ -145,8 +145,8 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(3, OUTCNT) = "03" '④データ種別コード
                     ' This is the run date, not the data year.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd") '⑤作成年月日
-                    ' The lookup is keyed by HCD alone, without TCD.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dc1("tb1_HCD"))).ToString("0") '⑥保険者区分
+                    ' The lookup is keyed by HCD and TCD.
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dc1("tb1_HCD") & " and TCD=" & dc1("tb1_TCD"))).ToString("0") '⑥保険者区分
                     ' Fields this method does not set stay Nothing.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84) '⑦予備（右詰め）
 

@@ -437,7 +437,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     ' Val turns an empty or non-numeric lookup result into 0, so this field is
                     ' never blank.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & cmd("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & cmd("tb1_HCD") & " and TCD=" & cmd("tb1_TCD"))).ToString("0")
                     ' 84 spaces fill this field regardless of the data.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
 

@@ -390,8 +390,8 @@ Partial Public Class FPDCLASSjH30
                     ' This is the run date, not a data date, so running again on another day
                     ' changes this field.
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")
-                    ' Refer2 looks up 保険者マスタ by HCD alone, without TCD.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbREADtr1("tb1_HCD"))).ToString("0")
+                    ' Refer2 looks up 保険者マスタ by HCD and TCD.
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbREADtr1("tb1_HCD") & " and TCD=" & dbREADtr1("tb1_TCD"))).ToString("0")
                     ' Slot 6 is a filler of 84 spaces.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
                     ' The label is padded with spaces to 10 as measured by LenB. For example, a

@@ -143,8 +143,8 @@ Partial Public Class FPDCLASSjH30
 
                     ' This is the date the program runs, not a date from the data.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd") 'ファイル作成年月日(西暦下2桁,月,日6bytes
-                    ' The insurer master lookup filters on HCD alone, not on TCD.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & myReader1("tb1_HCD"))).ToString("0")
+                    ' The insurer master lookup filters on HCD and TCD.
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & myReader1("tb1_HCD") & " and TCD=" & myReader1("tb1_TCD"))).ToString("0")
                     ' Field 6 is 84 spaces of blank filler.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
 

@@ -302,9 +302,9 @@ Partial Public Class FPDCLASSjH30
                     ' produces a different record on another day.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                                     '時点
 
-                    ' The 保険者マスタ lookup is keyed by HCD alone. The "0" format writes at least one
+                    ' The 保険者マスタ lookup is keyed by HCD and TCD. The "0" format writes at least one
                     ' digit with no padding and rounds any fraction.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dtFPAL10("tb1_HCD"))).ToString("0")       'DIV
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dtFPAL10("tb1_HCD") & " and TCD=" & dtFPAL10("tb1_TCD"))).ToString("0")       'DIV
 
                     ' 84 spaces fill field 6. Fields 7 to 46, 54 to 76 and 133 to 200 are not set
                     ' in this function.

@@ -332,7 +332,7 @@ Partial Public Class FPDCLASSjH30
                     '作成年月日
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")
                     '保険者区分
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr1("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr1("tb1_HCD") & " and TCD=" & dr1("tb1_TCD"))).ToString("0")
                     '空白部分
                     JISYFDW(6, OUTCNT) = Space(84)
                     '****データレコード項目の設定*********************************

@@ -160,9 +160,9 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(3, OUTCNT) = "09"
                     ' Stamps the run date, so output rows differ between days.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    ' The insurer master is looked up by HCD alone, not by TCD and HCD as in the
+                    ' The insurer master is looked up by HCD and TCD as in the
                     ' main query. Val turns an empty or non-numeric result into 0.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr1("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr1("tb1_HCD") & " and TCD=" & dr1("tb1_TCD"))).ToString("0")
                     JISYFDW(6, OUTCNT) = Space(84)
                     ' Names shorter than 10 by LenB are padded with spaces to 10; longer names
                     ' pass unchanged.

@@ -351,7 +351,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(2, OUTCNT) = Val(Cn.Item("tb1_HCD")).ToString("000") '保険者番号(3桁)
                     JISYFDW(3, OUTCNT) = "10"                                    '報告データ種別
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")           '作成年月日(6桁)
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & Cn.Item("tb1_HCD"))).ToString("0") '事業体区分
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & Cn.Item("tb1_HCD") & " and TCD=" & Cn.Item("tb1_TCD"))).ToString("0") '事業体区分
                     JISYFDW(6, OUTCNT) = Space(84) '予備
 
                     JISYFDW(47, OUTCNT) = If(LenB(Cn.Item("tb1_J0001")) < 10, Cn.Item("tb1_J0001") & Space(10 - LenB(Cn.Item("tb1_J0001"))), Cn.Item("tb1_J0001"))

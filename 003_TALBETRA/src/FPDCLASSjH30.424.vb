@@ -344,7 +344,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     ' The one-digit format pads nothing. A DIV of 10 or more is written at full
                     ' width.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & RS11("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & RS11("tb1_HCD") & " and TCD=" & RS11("tb1_TCD"))).ToString("0")
                     ' This is 84 spaces of filler that keeps the record width fixed.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
 

@@ -132,7 +132,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(3, OUTCNT) = "12"                                                                 '帳表コード(2)
                     ' The creation date is the run date, not a value from the data.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                                  '作成年月日(6)年月
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & JRD("tb1_HCD"))).ToString("0")   '有料・無料番号(1)
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & JRD("tb1_HCD") & " and TCD=" & JRD("tb1_TCD"))).ToString("0")   '有料・無料番号(1)
                     JISYFDW(6, OUTCNT) = Space(84)                                          '予備(84)
                     ' Names shorter than 10 by LenB are padded with spaces. Longer names are kept
                     ' whole, not truncated.

@@ -177,8 +177,8 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(2, OUTCNT) = Val(KYDR("tb1_HCD")).ToString("000")
                     JISYFDW(3, OUTCNT) = "13"
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    ' The lookup matches on HCD alone, not on TCD.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & KYDR("tb1_HCD"))).ToString("0")
+                    ' The lookup matches on HCD and TCD.
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & KYDR("tb1_HCD") & " and TCD=" & KYDR("tb1_TCD"))).ToString("0")
                     JISYFDW(6, OUTCNT) = Space(84)
                     For I = 0 To 11
                         ' JISYFDW(77) starts as Nothing, which joins as an empty string, so the

@@ -253,7 +253,7 @@ Partial Public Class FPDCLASSjH30
                     ' This is today's date at run time, not the survey year, so the same data
                     ' produces a different record on another day.
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")                      '基準日付
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & READ1("tb1_HCD"))).ToString("0")           '被保険者区分
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & READ1("tb1_HCD") & " and TCD=" & READ1("tb1_TCD"))).ToString("0")           '被保険者区分
                     ' This is an 84-space filler. Fields 7 to 46, 54 to 76 and 141 to 200 are not
                     ' set here and stay Nothing.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)

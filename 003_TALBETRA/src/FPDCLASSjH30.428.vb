@@ -222,9 +222,9 @@ Partial Public Class FPDCLASSjH30
                     ' This field is the run day in yyMMdd form, so the same data gives a different
                     ' record on a different day.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    ' The master lookup filters by HCD alone, unlike the main query, which also
+                    ' The master lookup filters by HCD and TCD, like the main query, which also
                     ' matches TCD. The result goes through Val and is written as a single digit.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & reader("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & reader("tb1_HCD") & " and TCD=" & reader("tb1_TCD"))).ToString("0")
                     ' Field 6 is 84 spaces. Fields 7 to 46 are not set here.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
                     ' J0001 is padded on the right with spaces until LenB reaches 10. A value

@@ -241,7 +241,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
 
                     ' The insurer's DIV from 保険者マスタ is written as a number of at least one digit.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & R1("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & R1("tb1_HCD") & " and TCD=" & R1("tb1_TCD"))).ToString("0")
 
                     ' Field 6 is a blank filler of 84 spaces.
                     JISYFDW(6, OUTCNT) = New String(CType(" ", Char), CType(84, Integer))

@@ -422,7 +422,7 @@ Partial Public Class FPDCLASSjH30
                     ''処理年月日 =====================================
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     ''帳票区分 =====================================
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbREAD01("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbREAD01("tb1_HCD") & " and TCD=" & dbREAD01("tb1_TCD"))).ToString("0")
                     ''未定義領域 =====================================
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
 

@@ -372,10 +372,10 @@ Partial Public Class FPDCLASSjH30
                     ' The creation date is the date the file is built, so runs on different days
                     ' differ in this field.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                                      'レコード作成年月日(byte3)
-                    ' The lookup key is HCD alone, without TCD. The format "0" writes one digit
+                    ' The lookup key is HCD and TCD. The format "0" writes one digit
                     ' for 0 to 9 and more digits for larger values, and Val gives 0 for a value
                     ' with no leading digits.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & readTbl_ds!tb1_HCD)).ToString("0")    'レコード作成者区分(byte117)　184 183
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & readTbl_ds!tb1_HCD & " and TCD=" & readTbl_ds!tb1_TCD)).ToString("0")    'レコード作成者区分(byte117)　184 183
                     ' Slots 7 to 46, 54 to 76 and 133 to 200 are not written by this function.
                     JISYFDW(6, OUTCNT) = Space(84)                                                          'フィラー(byte5)
                     ' The text field is padded with trailing spaces to a LenB of 10. A value whose

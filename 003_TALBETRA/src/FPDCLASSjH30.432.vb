@@ -300,7 +300,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(2, OUTCNT) = Val(DR1.Item("tb1_HCD")).ToString("000")
                     JISYFDW(3, OUTCNT) = "08"
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & DR1.Item("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & DR1.Item("tb1_HCD") & " and TCD=" & DR1.Item("tb1_TCD"))).ToString("0")
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
                     JISYFDW(47, OUTCNT) = If(modString.LenB(DR1.Item("tb1_J0001")) < 10, DR1.Item("tb1_J0001") & New String(" ", 10 - modString.LenB(DR1.Item("tb1_J0001"))), DR1.Item("tb1_J0001"))
                     JISYFDW(77, OUTCNT) = If(DR1.Item("tb1_J0011") >= 0, "0" & Math.Abs(Decimal.Parse(DR1.Item("tb1_J0011"))).ToString("000000000000"),

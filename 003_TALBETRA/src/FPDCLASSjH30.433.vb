@@ -129,7 +129,7 @@ Partial Public Class FPDCLASSjH30
                     ' This is the run date, so the same data gives a different field on another
                     ' day.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & RS("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & RS("tb1_HCD") & " and TCD=" & RS("tb1_TCD"))).ToString("0")
                     ' This is an 84-space filler.
                     JISYFDW(6, OUTCNT) = New String(" ", 84) 'FILLER DEFのJISY08F133から全体にするためにやっとく
                     '1項目目から・・

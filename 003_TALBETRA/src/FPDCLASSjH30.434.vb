@@ -407,9 +407,9 @@ Partial Public Class FPDCLASSjH30
                     ' This is the run date, not a date from the data, so runs on different days
                     ' give different records for the same rows.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    ' The lookup filters 保険者マスタ on HCD alone, without TCD, and "0" rounds the
+                    ' The lookup filters 保険者マスタ on HCD and TCD, and "0" rounds the
                     ' result to a whole number.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & WW_DR.Item("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & WW_DR.Item("tb1_HCD") & " and TCD=" & WW_DR.Item("tb1_TCD"))).ToString("0")
                     ' Fields 47 to 53 take the J0001 values of seven sets in order: the main DIV
                     ' 46 row, then t1 to t6. Each is padded with spaces on the right until LenB
                     ' reaches 10. A value with LenB 6 gets 4 spaces, and one already at 10 or more

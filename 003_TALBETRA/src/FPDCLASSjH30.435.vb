@@ -426,7 +426,7 @@ Partial Public Class FPDCLASSjH30
                     ' Val turns the Refer2 result into a number, with empty or non-numeric text
                     ' giving 0. The format "0" writes one digit for 0 to 9 and more digits for
                     ' larger values.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & oReader1.Item("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & oReader1.Item("tb1_HCD") & " and TCD=" & oReader1.Item("tb1_TCD"))).ToString("0")
                     ' Field 6 is filled with 84 spaces.
                     JISYFDW(6, OUTCNT) = (New String(" ", 84))
 

@@ -124,7 +124,7 @@ Partial Public Class FPDCLASSjH30
           JISYFDW(3, OUTCNT) = "12" '様式番号
           ' Depends on the run date, so reruns give different output.
           JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd") '作成年月日
-          JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & cmd("tb1_HCD"))).ToString("0") '状態識別
+          JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & cmd("tb1_HCD") & " and TCD=" & cmd("tb1_TCD"))).ToString("0") '状態識別
           JISYFDW(6, OUTCNT) = Space(84) '空白
 
           ' ********************************************************

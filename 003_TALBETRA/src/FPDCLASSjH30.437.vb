@@ -145,8 +145,8 @@ Partial Public Class FPDCLASSjH30
                     ' differs here.
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")
 
-                    ' The division is looked up by HCD alone, without TCD.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & OdbcDr1("tb1_HCD"))).ToString("0")
+                    ' The division is looked up by HCD and TCD.
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & OdbcDr1("tb1_HCD") & " and TCD=" & OdbcDr1("tb1_TCD"))).ToString("0")
 
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
 

@@ -284,7 +284,7 @@ Partial Public Class FPDCLASSjH30
                     ' The creation date is today's date at run time, not a value taken from the
                     ' data.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd") '作成日／yymmdd
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & objReader.Item("tb1_HCD"))).ToString("0") '保険者区分／1.政令市/2.県　読込/1～2
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & objReader.Item("tb1_HCD") & " and TCD=" & objReader.Item("tb1_TCD"))).ToString("0") '保険者区分／1.政令市/2.県　読込/1～2
                     ' Field 6 is always 84 spaces, whatever the data.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)   'データ区分／全桁スペース84桁
 

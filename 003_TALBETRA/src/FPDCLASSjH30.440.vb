@@ -478,7 +478,7 @@ Partial Public Class FPDCLASSjH30
                 JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
 
                 '調査日Ｆ区分(1桁半角)
-                JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & tb1("tb1_HCD"))).ToString("0")
+                JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & tb1("tb1_HCD") & " and TCD=" & tb1("tb1_TCD"))).ToString("0")
 
                 'スペース(84桁)
                 JISYFDW(6, OUTCNT) = Space(84)

@@ -198,7 +198,7 @@ Partial Public Class FPDCLASSjH30
                     'データ作成日
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     '編成区分１
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & objCmd("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & objCmd("tb1_HCD") & " and TCD=" & objCmd("tb1_TCD"))).ToString("0")
                     '予備（スペース）
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
                     ''保険者名

@@ -421,7 +421,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(2, OUTCNT) = Val(R_Reader("tb1_HCD")).ToString("000")
                     JISYFDW(3, OUTCNT) = "04"
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & R_Reader("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & R_Reader("tb1_HCD") & " and TCD=" & R_Reader("tb1_TCD"))).ToString("0")
 
                     JISYFDW(6, OUTCNT) = New String(CType(" ", Char), 84)
 

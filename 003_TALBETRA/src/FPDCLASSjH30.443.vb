@@ -208,7 +208,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(2, OUTCNT) = Val(jIDO("tb1_HCD")).ToString("000") '2.保険者
                     JISYFDW(3, OUTCNT) = "05" '3.診療年月(手入力)
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd") '4.作成年月日
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & jIDO("tb1_HCD"))).ToString("0") '5.入外適用区分
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & jIDO("tb1_HCD") & " and TCD=" & jIDO("tb1_TCD"))).ToString("0") '5.入外適用区分
                     JISYFDW(6, OUTCNT) = New String(CChar(" "), 84) '6.レセプト枚数＋給付担当者内訳（空白）
 
                     '主な歯科疾患の治療が必要なもの(1)

@@ -181,9 +181,9 @@ Partial Public Class FPDCLASSjH30
                     ' The run date, not the data year, so reruns on different days produce
                     ' different records.
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")
-                    ' The insurer master is looked up by HCD alone, not by HCD and TCD as in the
+                    ' The insurer master is looked up by HCD and TCD as in the
                     ' queries, and formatted to one digit.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & drXX("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & drXX("tb1_HCD") & " and TCD=" & drXX("tb1_TCD"))).ToString("0")
                     ' Field 6 is a fixed run of 84 blanks.
                     JISYFDW(6, OUTCNT) = "".PadRight(84)
 

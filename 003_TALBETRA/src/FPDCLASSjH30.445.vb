@@ -244,7 +244,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd") '処理年月日
                     ' The 保険者マスタ DIV for this insurer is written as a single digit through the "0"
                     ' format. A value of 10 or more widens the field.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & adoRS.Item("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & adoRS.Item("tb1_HCD") & " and TCD=" & adoRS.Item("tb1_TCD"))).ToString("0")
 
                     JISYFDW(6, OUTCNT) = New String(" "c, 84) '84 予備
 

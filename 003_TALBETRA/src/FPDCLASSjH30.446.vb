@@ -413,7 +413,7 @@ Partial Public Class FPDCLASSjH30
 
                     '変更 2012.09.07
 
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & ODR1.Item("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & ODR1.Item("tb1_HCD") & " and TCD=" & ODR1.Item("tb1_TCD"))).ToString("0")
 
                     ' Field 6 is always 84 spaces.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84) 'ダミー

@@ -134,7 +134,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(2, OUTCNT) = Val(MainDR("tb1_HCD")).ToString("000") '保険者番号
                     JISYFDW(3, OUTCNT) = "09" '帳票種類コード
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd") '作成年月日
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & MainDR("tb1_HCD"))).ToString("0") '保険者種類コード
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & MainDR("tb1_HCD") & " and TCD=" & MainDR("tb1_TCD"))).ToString("0") '保険者種類コード
                     JISYFDW(6, OUTCNT) = New String(" "c, 84) 'dummy
 
                     ' Pads on the right with spaces up to 10 by LenB length. Longer values are

@@ -389,7 +389,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = (Date.Today.ToString("yyMMdd"))
                     ' This lookup runs once per yearly row. Val returns 0 for text without a
                     ' leading number, so an empty lookup result writes "0".
-                    JISYFDW(5, OUTCNT) = (Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD"))).ToString("0"))
+                    JISYFDW(5, OUTCNT) = (Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD") & " and TCD=" & rs("tb1_TCD"))).ToString("0"))
                     ' Field 6 is 84 spaces of fixed filler.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
                     ' Text shorter than 10 by LenB is padded with spaces up to 10 LenB units. Text

@@ -545,7 +545,7 @@ Partial Public Class FPDCLASSjH30
                     ' Val turns non-numeric text into 0, which is written as "0". The "0" format
                     ' keeps all digits, so a value of 10 or more widens the field beyond one
                     ' character.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & r("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & r("tb1_HCD") & " and TCD=" & r("tb1_TCD"))).ToString("0")
                     ' Field 6 is always 84 spaces.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
                     ' The value is padded with spaces up to 10 as measured by LenB. For example, a

@@ -93,8 +93,8 @@ Partial Public Class FPDCLASSjH30
                     ' This is the run date, not a value from the data, so reruns on another day
                     ' differ.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    ' DIV is looked up by insurer number alone, without the prefecture.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rsSELECTt1("tb1_HCD"))).ToString("0")
+                    ' DIV is looked up by insurer and prefecture codes.
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rsSELECTt1("tb1_HCD") & " and TCD=" & rsSELECTt1("tb1_TCD"))).ToString("0")
                     ' Fixed 84-space filler.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
                     '地方区分名

@@ -216,7 +216,7 @@ Partial Public Class FPDCLASSjH30
                     ' value would widen the header.
                     Dim TCD As String = Val(dbDataReader("tb1_TCD")).ToString("00")
                     '                保険者番号取得時は、旧保険者番号を採用
-                    Dim HCD As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & dbDataReader("tb1_HCD"))
+                    Dim HCD As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & dbDataReader("tb1_HCD") & " and TCD=" & dbDataReader("tb1_TCD"))
                     ' An OLDHCD of "0" or empty means there is no old number, so the current HCD
                     ' is used instead.
                     If HCD = "0" Then HCD = ""
@@ -231,7 +231,7 @@ Partial Public Class FPDCLASSjH30
                     Dim DATE_SYOR As String = Date.Today.ToString("yyMMdd")
                     ' DIV is written as a single digit. Val turns empty or non-numeric text into
                     ' 0, and a value of 10 or more widens the header.
-                    Dim DIV As String = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbDataReader("tb1_HCD"))).ToString("0")
+                    Dim DIV As String = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbDataReader("tb1_HCD") & " and TCD=" & dbDataReader("tb1_TCD"))).ToString("0")
 
                     ' The rate for this row's year with category code 09 is scaled by 10^8 so that
                     ' eight decimal places survive the integer-only field. A rate of 0.1234 is
@@ -243,7 +243,7 @@ Partial Public Class FPDCLASSjH30
                     OUTSTR += Val(ﾎｹﾝｼｬﾊﾞﾝｺﾞｳ).ToString("000") ' 保険者番号
                     OUTSTR += "01" ' 識別コード
                     OUTSTR += Date.Today.ToString("yyMMdd")
-                    OUTSTR += Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbDataReader("tb1_HCD"))).ToString("0")
+                    OUTSTR += Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbDataReader("tb1_HCD") & " and TCD=" & dbDataReader("tb1_TCD"))).ToString("0")
 
 
                     ' Every output line is 1024 characters before its CRLF. Each starts with a

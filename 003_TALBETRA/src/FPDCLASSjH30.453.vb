@@ -279,7 +279,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     ' The insurer's DIV from 保険者マスタ is written as one digit. A value of 10 or more
                     ' would take more than one character.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD") & " and TCD=" & rs("tb1_TCD"))).ToString("0")
                     ' This is a fixed filler of 84 spaces kept in slot 6 of every record.
                     JISYFDW(6, OUTCNT) = "".PadRight(84)
 

@@ -225,9 +225,9 @@ Partial Public Class FPDCLASSjH30
                     ' Uses the server's local date at the moment each record is built, as yyMMdd
                     ' with no separators.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")  '== FDW作成日付 ==
-                    ' Looked up by HCD alone. Val turns a result with no leading digits into 0, so
+                    ' Looked up by HCD and TCD. Val turns a result with no leading digits into 0, so
                     ' the field is then "0".
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & MEJHA_dr1.Item("tb1_HCD"))).ToString("0")                      '== 事業主本人区分 ==
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & MEJHA_dr1.Item("tb1_HCD") & " and TCD=" & MEJHA_dr1.Item("tb1_TCD"))).ToString("0")                      '== 事業主本人区分 ==
 
                     '---[ｽﾍﾟｰｽ埋め]
                     JISYFDW(6, OUTCNT) = New String(" ", 84)

@@ -303,9 +303,9 @@ Partial Public Class FPDCLASSjH30
                     ' The creation date is the server's current date, so the same data run on a
                     ' different day gives a different field.
                     JISYFDW(4, OUTCNT) = System.DateTime.Today.ToString("yyMMdd")                                   '5.作成年月日
-                    ' The filter passes HCD only, without TCD. Val turns an empty or non-numeric
+                    ' The filter passes HCD and TCD. Val turns an empty or non-numeric
                     ' lookup result into 0, which is written as "0".
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & JISYFDReader1.Item("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & JISYFDReader1.Item("tb1_HCD") & " and TCD=" & JISYFDReader1.Item("tb1_TCD"))).ToString("0")
                     ' Column 6 is a fixed filler of 84 spaces.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
 

@@ -452,7 +452,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = System.DateTime.Today.ToString("yyMMdd")                       '報告年月日
                     ' Val turns an empty or non-numeric lookup result into 0, and this field is
                     ' then "0".
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & odrJISY("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & odrJISY("tb1_HCD") & " and TCD=" & odrJISY("tb1_TCD"))).ToString("0")
                     ' Fills field 6 with 84 spaces.
                     JISYFDW(6, OUTCNT) = New String(Chr(&H20), 84)
 

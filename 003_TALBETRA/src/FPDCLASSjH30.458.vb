@@ -175,7 +175,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")
                     ' Val yields 0 when the DIV value has no leading number; the "0" format gives
                     ' one digit, or more if the value exceeds 9.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & cn("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & cn("tb1_HCD") & " and TCD=" & cn("tb1_TCD"))).ToString("0")
                     ' 84 spaces of blank padding in the fixed-width line.
                     JISYFDW(6, OUTCNT) = New String(CType(" ", Char), 84)
                     '保険者名

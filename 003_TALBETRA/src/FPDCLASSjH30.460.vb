@@ -419,7 +419,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(3, OUTCNT) = "08"
                     '作成年月日（yymmdd)
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    ' The insurer DIV is looked up by HCD alone, not by HCD and TCD as in the
+                    ' The insurer DIV is looked up by HCD and TCD as in the
                     ' query filters. Val turns a non-numeric result into 0. The "0" format gives
                     ' one digit only for values 0-9 and more digits for larger values. In each
                     ' numeric field that follows, the first character is "0" for values of zero or
@@ -431,7 +431,7 @@ Partial Public Class FPDCLASSjH30
                     ' become integer digits; 1.23456 gives "0000000123456". The J0001 fields are
                     ' padded with spaces to 10 as measured by LenB, and a value already 10 or
                     ' longer passes through unchanged at its own length.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & readcmd("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & readcmd("tb1_HCD") & " and TCD=" & readcmd("tb1_TCD"))).ToString("0")
                     '予備
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
 

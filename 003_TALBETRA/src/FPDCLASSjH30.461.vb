@@ -156,7 +156,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
 
                     '機種識別符号
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs!tb1_HCD)).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs!tb1_HCD & " and TCD=" & rs!tb1_TCD)).ToString("0")
 
                     'ダミー
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)

@@ -141,7 +141,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(2, OUTCNT) = Val(jisyDr12("tb1_HCD")).ToString("000")
                     JISYFDW(3, OUTCNT) = "12"
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & jisyDr12("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & jisyDr12("tb1_HCD") & " and TCD=" & jisyDr12("tb1_TCD"))).ToString("0")
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
                     JISYFDW(47, OUTCNT) = If((LenB(jisyDr12("tb1_J0001")) < 10), jisyDr12("tb1_J0001") & New String(" ", 10 - LenB(jisyDr12("tb1_J0001"))), jisyDr12("tb1_J0001"))
                     JISYFDW(77, OUTCNT) = If(jisyDr12("tb1_J0011") >= 0, "0" & Math.Abs(Decimal.Parse(jisyDr12("tb1_J0011"))).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(jisyDr12("tb1_J0011"))).ToString("000000000000"))
@@ -331,7 +331,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(2, OUTCNT) = Val(jisyDr13("tb1_HCD")).ToString("000")
                     JISYFDW(3, OUTCNT) = "13"
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & jisyDr13("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & jisyDr13("tb1_HCD") & " and TCD=" & jisyDr13("tb1_TCD"))).ToString("0")
 
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
                     For I = 0 To 11

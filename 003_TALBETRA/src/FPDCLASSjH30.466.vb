@@ -229,7 +229,7 @@ Partial Public Class FPDCLASSjH30
                     Dim work保険者 As String
                     ' If the insurer master has an OLDHCD, it is written instead of the current
                     ' HCD. An OLDHCD of "0" is handled like an empty one.
-                    work保険者 = Refer("保険者マスタ", "OLDHCD", "HCD=" & rs("tb1_HCD"))
+                    work保険者 = Refer("保険者マスタ", "OLDHCD", "HCD=" & rs("tb1_HCD") & " and TCD=" & rs("tb1_TCD"))
                     If work保険者 = "0" Then
                         work保険者 = ""
                     End If
@@ -246,7 +246,7 @@ Partial Public Class FPDCLASSjH30
                     Dim work出力日 As String = CDate(Date.Today).ToString("yyMMdd")
                     ' DIV is written as a single digit. A value of 10 or more gives two digits and
                     ' lengthens the record.
-                    Dim work連番 As String = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD"))).ToString("0")
+                    Dim work連番 As String = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD") & " and TCD=" & rs("tb1_TCD"))).ToString("0")
 
                     ' The rate is scaled by 10^8 so it can fill an integer field. For example,
                     ' 0.0123 becomes 1230000 and is written as "0000001230000". The lookup uses
@@ -270,7 +270,7 @@ Partial Public Class FPDCLASSjH30
                     ' with records 02 to 04 of the same row.
                     wHD1 += "01"
                     wHD1 += Date.Today.ToString("yyMMdd")
-                    wHD1 += Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD"))).ToString("0")
+                    wHD1 += Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD") & " and TCD=" & rs("tb1_TCD"))).ToString("0")
                     wHD1 += Space(84)
 
 

@@ -351,7 +351,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(3, OUTCNT) = "01"
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
 
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & DJOY07015F01Rd1("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & DJOY07015F01Rd1("tb1_HCD") & " and TCD=" & DJOY07015F01Rd1("tb1_TCD"))).ToString("0")
                     JISYFDW(6, OUTCNT) = New String(CType(" ", Char), 84)
 
                     ' レセプト件数

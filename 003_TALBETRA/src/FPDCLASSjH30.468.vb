@@ -264,7 +264,7 @@ Partial Public Class FPDCLASSjH30
                     '抽出日付
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     '集計区分
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD") & " and TCD=" & rs("tb1_TCD"))).ToString("0")
                     '空白
                     JISYFDW(6, OUTCNT) = Space(84)
 

@@ -135,7 +135,7 @@ Partial Public Class FPDCLASSjH30
                     ' gives a different record.
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")
                     ' The insurer's DIV is written as one digit.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dw1("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dw1("tb1_HCD") & " and TCD=" & dw1("tb1_TCD"))).ToString("0")
                     ' Blank filler of 84 spaces.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
                     ' Values shorter than 10, as counted by LenB, are padded with spaces to

@@ -453,7 +453,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     ' This reads the insurer's DIV from 保険者マスタ through Refer2. It is written with
                     ' format "0", so a value of 10 or more takes more than one character.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & myReader("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & myReader("tb1_HCD") & " and TCD=" & myReader("tb1_TCD"))).ToString("0")
                     ' This slot is filled with exactly 84 spaces.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
                     ' When LenB of the text is under 10, spaces pad it on the right to 10. For

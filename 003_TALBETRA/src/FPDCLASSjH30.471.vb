@@ -404,7 +404,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(2, OUTCNT) = Val(dr1("tb1_HCD")).ToString("000")
                     JISYFDW(3, OUTCNT) = "05"
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr1("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr1("tb1_HCD") & " and TCD=" & dr1("tb1_TCD"))).ToString("0")
                     JISYFDW(6, OUTCNT) = New String(" ", 84) 'SPACE(84)
                     JISYFDW(47, OUTCNT) = If(LenB(dr1("tb1_J0001")) < 10, dr1("tb1_J0001") & New String(" ", 10 - LenB(dr1("tb1_J0001"))), dr1("tb1_J0001"))
                     JISYFDW(77, OUTCNT) = If(dr1("tb1_J0011") >= 0, "0" & Math.Abs(Decimal.Parse(dr1("tb1_J0011"))).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(dr1("tb1_J0011"))).ToString("000000000000"))

@@ -156,7 +156,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' Val turns an empty or non-numeric lookup result into 0. The "0" format gives
                     ' one digit for DIV 0 to 9 and more digits above that.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & objReader("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & objReader("tb1_HCD") & " and TCD=" & objReader("tb1_TCD"))).ToString("0")
 
                     ' Field 6 is 84 spaces. Fields 7 to 46 and 48 to 76 are not set here and stay
                     ' Nothing in this record.

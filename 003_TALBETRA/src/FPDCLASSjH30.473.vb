@@ -399,10 +399,10 @@ Partial Public Class FPDCLASSjH30
                     ' The run date in yyMMdd form, so the same data produces a different record on
                     ' another day.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    ' This lookup is keyed by HCD alone, unlike the queries above, which also
+                    ' This lookup is keyed by HCD and TCD, like the queries above, which also
                     ' match TCD. Val turns a non-numeric result into 0, which is written as "0". A
                     ' multi-digit DIV is written in full.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & Rs("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & Rs("tb1_HCD") & " and TCD=" & Rs("tb1_TCD"))).ToString("0")
                     ' An 84-space filler field, kept at exactly this width for the fixed-width
                     ' layout.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)

@@ -431,9 +431,9 @@ Partial Public Class FPDCLASSjH30
                     ' The creation date is the day of the run, so re-running on another day
                     ' changes this field.
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")    '作成年月日
-                    ' The insurer class is looked up by HCD alone. Val makes a non-numeric lookup
+                    ' The insurer class is looked up by HCD and TCD. Val makes a non-numeric lookup
                     ' result "0".
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & cmd0("tb1_HCD"))).ToString("0")  '保険者区分
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & cmd0("tb1_HCD") & " and TCD=" & cmd0("tb1_TCD"))).ToString("0")  '保険者区分
                     ' Filler that keeps the fixed positions of the later fields.
                     JISYFDW(6, OUTCNT) = Space(84)
 

@@ -163,9 +163,9 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(2, OUTCNT) = Val(rs("tb1_HCD")).ToString("000") '保険者コード    5-7
                     JISYFDW(3, OUTCNT) = "09" 'システムＣＤ 8-9
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd") '最終更新日    10-15
-                    ' The division is looked up by HCD alone, not by TCD, and is written as a
+                    ' The division is looked up by HCD and TCD, and is written as a
                     ' single digit.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD"))).ToString("0")  '3桁目 ‘1：月報（１月目または１～２月目）、２：２月目報、５：３月以降　のの随時報（FD用） 16桁目
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD") & " and TCD=" & rs("tb1_TCD"))).ToString("0")  '3桁目 ‘1：月報（１月目または１～２月目）、２：２月目報、５：３月以降　のの随時報（FD用） 16桁目
                     ' This field is 84 spaces.
                     JISYFDW(6, OUTCNT) = Space(84)  'データ種別　17-16
 

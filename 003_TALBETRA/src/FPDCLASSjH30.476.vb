@@ -361,9 +361,9 @@ Partial Public Class FPDCLASSjH30
                     ' on different days gives different records.
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")
 
-                    ' Looks up the insurer's DIV by HCD alone, without TCD. Format "0" gives a
+                    ' Looks up the insurer's DIV by HCD and TCD. Format "0" gives a
                     ' single character only for 0 to 9; larger values widen the field.
-                    JISYFDW(5, OUTCNT) = (Val(Refer2("保険者マスタ", "DIV", "HCD=" & R_READER("tb1_HCD")))).ToString("0")
+                    JISYFDW(5, OUTCNT) = (Val(Refer2("保険者マスタ", "DIV", "HCD=" & R_READER("tb1_HCD") & " and TCD=" & R_READER("tb1_TCD")))).ToString("0")
 
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
 

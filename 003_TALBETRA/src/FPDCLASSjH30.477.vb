@@ -316,9 +316,9 @@ Partial Public Class FPDCLASSjH30
                     ' Stamped with the run date, so identical input gives a different field on
                     ' another day.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    ' Looked up by HCD alone. An empty result reads as 0 through Val. The "0"
+                    ' Looked up by HCD and TCD. An empty result reads as 0 through Val. The "0"
                     ' format sets no maximum width, so 12 stays "12".
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & ToSqlNumber(rs("tb1_HCD")))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & ToSqlNumber(rs("tb1_HCD")) & " and TCD=" & ToSqlNumber(rs("tb1_TCD")))).ToString("0")
                     ' Eighty-four blanks as filler.
                     JISYFDW(6, OUTCNT) = Space(84)
 

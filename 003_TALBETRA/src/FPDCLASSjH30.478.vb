@@ -128,9 +128,9 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(3, OUTCNT) = "12"   '--JIS75-4 :12-13
                     ' This is the creation date, taken from today rather than from NENDO.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")    '--JIS75-5 :14-19
-                    ' The insurer DIV is looked up by HCD alone, and format "0" writes one digit
+                    ' The insurer DIV is looked up by HCD and TCD, and format "0" writes one digit
                     ' unless the value is 10 or more.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & ODR1("tb1_HCD"))).ToString("0") '--JIS75-6 :20
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & ODR1("tb1_HCD") & " and TCD=" & ODR1("tb1_TCD"))).ToString("0") '--JIS75-6 :20
                     ' 84 blanks cover positions 21–104, since 104 − 21 + 1 = 84.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)  '--JIS75-7 :21-104
                     '--JIS75-8    ：　保険（売上請求額） ＆ （請求額）
@@ -304,7 +304,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(2, OUTCNT) = Val(ODR1("tb1_HCD")).ToString("000")  '--JIS75-3 :9-11
                     JISYFDW(3, OUTCNT) = "13"   '--JIS75-4 :12-13
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")    '--JIS75-5 :14-19
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & ODR1("tb1_HCD"))).ToString("0") '--JIS75-6 :20
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & ODR1("tb1_HCD") & " and TCD=" & ODR1("tb1_TCD"))).ToString("0") '--JIS75-6 :20
                     JISYFDW(6, OUTCNT) = New String(" ", 84)  '--JIS75-7 :21-104
                     For I As Integer = 0 To 12 - 1 Step 1
                         ' Flags are appended in W01–W12 order, so field 77 becomes one character

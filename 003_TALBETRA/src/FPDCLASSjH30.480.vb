@@ -237,7 +237,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' OLDHCD, when set, replaces the current insurer code in the header. A result
                     ' of "0" or an empty string falls back to the row's own HCD.
-                    W1HCD = Refer("保険者マスタ", "OLDHCD", "HCD=" & myreader("tb1_HCD"))
+                    W1HCD = Refer("保険者マスタ", "OLDHCD", "HCD=" & myreader("tb1_HCD") & " and TCD=" & myreader("tb1_TCD"))
                     If W1HCD = "0" Then W1HCD = ""
                     W1HCD = If(W1HCD = "", myreader("tb1_HCD"), W1HCD)
                     ' The code is padded to three digits, so 7 becomes "007". A code above 999
@@ -250,7 +250,7 @@ Partial Public Class FPDCLASSjH30
                     W1DATE = W1SAIDATE.ToString("yyMMdd")
 
                     ' DIV is written as one digit; a DIV of 10 or more would widen the header.
-                    W1KUMICODE = Val(Refer2("保険者マスタ", "DIV", "HCD=" & myreader("tb1_HCD"))).ToString("0")
+                    W1KUMICODE = Val(Refer2("保険者マスタ", "DIV", "HCD=" & myreader("tb1_HCD") & " and TCD=" & myreader("tb1_TCD"))).ToString("0")
 
                     Dim KIESITU As String
 
@@ -274,7 +274,7 @@ Partial Public Class FPDCLASSjH30
                     W1DATA = W1DATA & W1JUNNO
                     W1DATA = W1DATA & Date.Today.ToString("yyMMdd")
 
-                    W1DATA = W1DATA & Val(Refer2("保険者マスタ", "DIV", "HCD=" & myreader("tb1_HCD"))).ToString("0")
+                    W1DATA = W1DATA & Val(Refer2("保険者マスタ", "DIV", "HCD=" & myreader("tb1_HCD") & " and TCD=" & myreader("tb1_TCD"))).ToString("0")
 
                     ' The header is 16 characters: year 2, prefecture 2, insurer 3, sequence 2,
                     ' date 6, DIV 1. The 84 spaces put the first data field at column 101. Record

@@ -316,7 +316,7 @@ Partial Public Class FPDCLASSjH30
                     '処理年月日
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     '保険制度区分
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rsaD("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rsaD("tb1_HCD") & " and TCD=" & rsaD("tb1_TCD"))).ToString("0")
                     'フィラー
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
 

@@ -464,9 +464,9 @@ Partial Public Class FPDCLASSjH30
                     ' This is the run date, not the record date, so the same data written on
                     ' another day differs in this field.
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd") '処理年月日
-                    ' Looked up by HCD alone, without TCD. Val turns a non-numeric result into 0,
+                    ' Looked up by HCD and TCD. Val turns a non-numeric result into 0,
                     ' written as "0". A value of 10 or more prints more than one digit.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & reader1("tb1_HCD"))).ToString("0") '医療保険区分
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & reader1("tb1_HCD") & " and TCD=" & reader1("tb1_TCD"))).ToString("0") '医療保険区分
                     '<---2015/12 追加--->
                     JISYFDW(6, OUTCNT) = New String(" "c, 84) '予備２
                     ' Pads J0001 with trailing spaces to width 10, as measured by modString.LenB.

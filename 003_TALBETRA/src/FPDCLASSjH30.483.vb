@@ -298,7 +298,7 @@ Partial Public Class FPDCLASSjH30
                     ' The DIV value comes from the insurer master and is formatted with "0". That
                     ' is one digit for 0 to 9, and a value of 10 or more would widen the record. A
                     ' missing or non-numeric value becomes 0 through Val.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & ToNumericCodeText(Convert.ToString(DataReader_1("tb1_HCD"))))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & ToNumericCodeText(Convert.ToString(DataReader_1("tb1_HCD"))) & " and TCD=" & ToNumericCodeText(Convert.ToString(DataReader_1("tb1_TCD"))))).ToString("0")
 
                     ' Field 6 is a fixed 84-space filler.
                     JISYFDW(6, OUTCNT) = Space(84)

@@ -352,10 +352,10 @@ Partial Public Class FPDCLASSjH30
                     ' Six digits of the run date in yyMMdd order, not the record's date. Output
                     ' for the same data therefore differs when run on another day.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    ' This lookup matches 保険者マスタ on HCD alone, whereas the main query matched it
+                    ' This lookup matches 保険者マスタ on HCD and TCD, as the main query matched it
                     ' on HCD and TCD. Val keeps only the leading number of the result, and the "0"
                     ' format adds no padding.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr1.Item("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr1.Item("tb1_HCD") & " and TCD=" & dr1.Item("tb1_TCD"))).ToString("0")
                     ' A fixed run of 84 spaces.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
 

@@ -199,7 +199,7 @@ Partial Public Class FPDCLASSjH30
                     ' This stamps the run date, so the same data produces different output on
                     ' different days.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & OdbcDr.Item("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & OdbcDr.Item("tb1_HCD") & " and TCD=" & OdbcDr.Item("tb1_TCD"))).ToString("0")
                     ' This is 84 spaces of filler for the record layout.
                     JISYFDW(6, OUTCNT) = New String(Chr(32), 84)
                     ' A value shorter than 10 by LenB count is padded with trailing spaces up to

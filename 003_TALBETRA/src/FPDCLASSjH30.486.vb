@@ -366,7 +366,7 @@ Partial Public Class FPDCLASSjH30
                     '数据制作时间
                     JISYFDW(04, OUTCNT) = DateTime.Today.ToString("yyMMdd")
                     '市町村识别
-                    JISYFDW(05, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & OdbcDRmain("tb1_HCD"))).ToString("0")
+                    JISYFDW(05, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & OdbcDRmain("tb1_HCD") & " and TCD=" & OdbcDRmain("tb1_TCD"))).ToString("0")
                     'FILLER
                     JISYFDW(06, OUTCNT) = Space(84)
 

@@ -396,7 +396,7 @@ Partial Public Class FPDCLASSjH30
                     ' The provision date is the day the export runs, so the same data exported on
                     ' different days differs in this field.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                          '提供年月日
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & objJHDR("tb1_HCD"))).ToString("0")      '保険者種類
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & objJHDR("tb1_HCD") & " and TCD=" & objJHDR("tb1_TCD"))).ToString("0")      '保険者種類
                     ' This 84-space filler sits between the key fields and the data fields.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)                                   '空白  （フィルター用）
 

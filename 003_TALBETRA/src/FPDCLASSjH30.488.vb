@@ -153,7 +153,7 @@ Partial Public Class FPDCLASSjH30
                     ' Run date in yyMMdd form, so the same data produces different records on
                     ' different days.
                     JISYFDW(4, OUTCNT) = ("" & Date.Today.ToString("yyMMdd"))
-                    JISYFDW(5, OUTCNT) = (Val(Refer2("保険者マスタ", "DIV", "HCD=" & SQLcmd("tb1_HCD"))).ToString("0"))
+                    JISYFDW(5, OUTCNT) = (Val(Refer2("保険者マスタ", "DIV", "HCD=" & SQLcmd("tb1_HCD") & " and TCD=" & SQLcmd("tb1_TCD"))).ToString("0"))
                     ' Filler of 84 spaces.
                     JISYFDW(6, OUTCNT) = (New String(" ", 84))
 

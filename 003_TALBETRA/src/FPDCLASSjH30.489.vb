@@ -347,7 +347,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                                      '年月日
                     ' Val turns an empty or non-numeric lookup result into "0"; a value of 10 or
                     ' more prints every digit.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & iBuf("tb1_HCD"))).ToString("0")          '02-01 保険者規模区分
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & iBuf("tb1_HCD") & " and TCD=" & iBuf("tb1_TCD"))).ToString("0")          '02-01 保険者規模区分
                     ' A fixed block of 84 spaces fills this field.
                     JISYFDW(6, OUTCNT) = Space(84)                                                          '94:84
 

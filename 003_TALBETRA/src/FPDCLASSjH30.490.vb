@@ -431,7 +431,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")  '処理対象開始年月日
                     ' Val turns a non-numeric lookup result into 0. The "0" format adds no
                     ' padding, so this field is one character only while DIV is 0 to 9.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader("tb1_HCD") & " and TCD=" & dbReader("tb1_TCD"))).ToString("0")
                     ' 84 spaces of filler.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)  '予備
 

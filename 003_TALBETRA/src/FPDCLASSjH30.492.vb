@@ -220,7 +220,7 @@ Partial Public Class FPDCLASSjH30
                     ' "01", and a non-numeric value becomes "00".
                     wTCD = Val(tb1("tb1_TCD")).ToString("00")
                     Dim wOLDHCD As String
-                    wOLDHCD = Refer("保険者マスタ", "OLDHCD", "HCD=" & tb1("tb1_HCD"))
+                    wOLDHCD = Refer("保険者マスタ", "OLDHCD", "HCD=" & tb1("tb1_HCD") & " and TCD=" & tb1("tb1_TCD"))
                     If wOLDHCD = "0" Then '旧保険者番号が0の場合、新保険者番号に置換 
                         wOLDHCD = ""
                     End If
@@ -242,7 +242,7 @@ Partial Public Class FPDCLASSjH30
                     Dim wDIV As String
                     ' DIV is written as one digit, and a value of 10 or more widens the
                     ' header.
-                    wDIV = Val(Refer2("保険者マスタ", "DIV", "HCD=" & tb1("tb1_HCD"))).ToString("0")
+                    wDIV = Val(Refer2("保険者マスタ", "DIV", "HCD=" & tb1("tb1_HCD") & " and TCD=" & tb1("tb1_TCD"))).ToString("0")
 
 
                     Dim wKIHON As Decimal
@@ -281,7 +281,7 @@ Partial Public Class FPDCLASSjH30
                     ' always written in this order.
                     OUTtxt += "01"
                     OUTtxt += Date.Today.ToString("yyMMdd")
-                    OUTtxt += Val(Refer2("保険者マスタ", "DIV", "HCD=" & tb1("tb1_HCD"))).ToString("0")
+                    OUTtxt += Val(Refer2("保険者マスタ", "DIV", "HCD=" & tb1("tb1_HCD") & " and TCD=" & tb1("tb1_TCD"))).ToString("0")
 
                     ' The header takes 16 characters: year 2, prefecture 2, insurer 3, record
                     ' number 2, date 6 and DIV 1. These 84 blanks make the data area start at

@@ -232,7 +232,7 @@ Partial Public Class FPDCLASSjH30
                     ' The record uses the insurer's OLDHCD when the master has one. A result of
                     ' "0" or an empty result falls back to the current HCD from the row.
                     Dim フ保険者番号 As String
-                    フ保険者番号 = Refer("保険者マスタ", "OLDHCD", "HCD=" & dr("tb1_HCD"))
+                    フ保険者番号 = Refer("保険者マスタ", "OLDHCD", "HCD=" & dr("tb1_HCD") & " and TCD=" & dr("tb1_TCD"))
                     If フ保険者番号 = "0" Then フ保険者番号 = ""
                     フ保険者番号 = If(フ保険者番号 = "", dr("tb1_HCD"), フ保険者番号)
                     ' Three digits, so 7 becomes "007". Val turns non-numeric text into 0, which
@@ -245,7 +245,7 @@ Partial Public Class FPDCLASSjH30
                     ' One character taken from the insurer's DIV. A non-numeric or empty value
                     ' gives "0", and a value of 10 or more would take two characters and shift the
                     ' record.
-                    Dim フ識別符号 As String = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD"))).ToString("0")    '中間・見込
+                    Dim フ識別符号 As String = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD") & " and TCD=" & dr("tb1_TCD"))).ToString("0")    '中間・見込
 
                     ' The rate is multiplied by 100000000 so that eight decimal places survive in
                     ' a whole-number field. A rate of 0.0125 becomes 1250000 and is written as
@@ -265,7 +265,7 @@ Partial Public Class FPDCLASSjH30
                     ' Record number: 01, 02 and 03 mark the three records of one insurer.
                     WW = WW & "01"
                     WW = WW & DateTime.Today.ToString("yyMMdd")
-                    WW = WW & Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD"))).ToString("0")    '中間・見込()
+                    WW = WW & Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD") & " and TCD=" & dr("tb1_TCD"))).ToString("0")    '中間・見込()
                     ' The header is 2 + 2 + 3 + 2 + 6 + 1 = 16 characters, and these 84 spaces
                     ' bring it to 100, the same in all three records.
                     WW = WW & Space(84)

@@ -346,10 +346,10 @@ Partial Public Class FPDCLASSjH30
                     ' Today's date as six digits. A run that crosses midnight gives its rows two
                     ' different dates.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    ' The insurer's DIV is looked up in 保険者マスタ by HCD alone. Val turns a
+                    ' The insurer's DIV is looked up in 保険者マスタ by HCD and TCD. Val turns a
                     ' non-numeric result into 0, and format "0" gives at least one digit without
                     ' cutting wider values.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & OdbcSelect1("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & OdbcSelect1("tb1_HCD") & " and TCD=" & OdbcSelect1("tb1_TCD"))).ToString("0")
                     ' Slot 6 is a blank filler of exactly 84 spaces.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
                     ' Slot 140 is filled here even though it comes after the per-DIV slots. The

@@ -189,7 +189,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(2, OUTCNT) = Val(rdata1("tb1_HCD")).ToString("000")
                     JISYFDW(3, OUTCNT) = "02" '　レコード種別
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd") '　更新年月日　6	6	 	Y	作成時の年月日
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rdata1("tb1_HCD"))).ToString("0") '　地域住民区分　7	1	 	Y	"1：地域住民（一般被保険者／国民健康保険組合）　（｢保険者区分｣による）"
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rdata1("tb1_HCD") & " and TCD=" & rdata1("tb1_TCD"))).ToString("0") '　地域住民区分　7	1	 	Y	"1：地域住民（一般被保険者／国民健康保険組合）　（｢保険者区分｣による）"
                     JISYFDW(6, OUTCNT) = Space(84)
                     JISYFDW(47, OUTCNT) = If(LenB(rdata1("tb1_J0001")) < 10, rdata1("tb1_J0001") & Space(10 - LenB(rdata1("tb1_J0001"))), rdata1("tb1_J0001"))
                     JISYFDW(77, OUTCNT) = If(rdata1("tb1_J0011") >= 0, "0" & System.Math.Abs(Decimal.Parse(rdata1("tb1_J0011"))).ToString("000000000000"), "-" & System.Math.Abs(Decimal.Parse(rdata1("tb1_J0011"))).ToString("000000000000"))

@@ -151,8 +151,8 @@ Partial Public Class FPDCLASSjH30
                     ' This stamps the run date, so the same data exported on another day gives a
                     ' different record.
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")
-                    ' DIV is looked up by HCD alone and written as at least one digit.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rrs("tb1_HCD"))).ToString("0") 'ヘッダー情報（5)を設定する
+                    ' DIV is looked up by HCD and TCD and written as at least one digit.
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rrs("tb1_HCD") & " and TCD=" & rrs("tb1_TCD"))).ToString("0") 'ヘッダー情報（5)を設定する
 
                     JISYFDW(6, OUTCNT) = New String(" ", 84)    '空白
 

@@ -299,9 +299,9 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(3, OUTCNT) = "04"                                       '8-9:情報種別ID
                     'データ項目
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")              '10-15:処理年月日（※３）
-                    ' The lookup uses HCD only, not TCD. Val turns an empty result into 0, and "0"
+                    ' The lookup uses HCD and TCD. Val turns an empty result into 0, and "0"
                     ' formats the value as one digit.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & OdbcReader("tb1_HCD"))).ToString("0")      '16-16:導入区分（※４）
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & OdbcReader("tb1_HCD") & " and TCD=" & OdbcReader("tb1_TCD"))).ToString("0")      '16-16:導入区分（※４）
                     ' The 84 spaces fill positions 17 to 100, directly after the one-character
                     ' field at position 16.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)

@@ -416,7 +416,7 @@ Partial Public Class FPDCLASSjH30
                     ' If Refer2 returns an empty or non-numeric value, Val makes it 0 and the
                     ' field is written as "0". A value of 10 or more prints two digits and shifts
                     ' the rest of the record.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & DRChks1("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & DRChks1("tb1_HCD") & " and TCD=" & DRChks1("tb1_TCD"))).ToString("0")
 
                     ' Field 6 is 84 spaces of filler that keep the record at its fixed width.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)

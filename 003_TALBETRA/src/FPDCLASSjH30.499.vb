@@ -127,7 +127,7 @@ Partial Public Class FPDCLASSjH30
                     ' The creation date is the day the method runs, not a date taken from the
                     ' data.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & cn2("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & cn2("tb1_HCD") & " and TCD=" & cn2("tb1_TCD"))).ToString("0")
 
                     JISYFDW(6, OUTCNT) = New String(" ", 84) ''ユーザー保留
 

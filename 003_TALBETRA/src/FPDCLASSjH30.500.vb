@@ -370,7 +370,7 @@ Partial Public Class FPDCLASSjH30
                     '作成年月日（西暦下２桁と月日）
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     '保険者区分
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & uc("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & uc("tb1_HCD") & " and TCD=" & uc("tb1_TCD"))).ToString("0")
                     'ダミー（半角スペース）
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
 

@@ -410,10 +410,10 @@ Partial Public Class FPDCLASSjH30
                     ' Uses the run date, not data from the table, so the same data produces a
                     ' different record on another day, for example "250401".
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")  '作成年月日
-                    ' Refer2 is given the HCD condition alone, without TCD. The result goes
+                    ' Refer2 is given the HCD and TCD condition. The result goes
                     ' through Val and is written with format "0", so a value of 10 or more takes
                     ' more than one character.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader2("tb1_HCD"))).ToString("0")  '提供元区分
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader2("tb1_HCD") & " and TCD=" & dbReader2("tb1_TCD"))).ToString("0")  '提供元区分
 
                     ' 84 spaces of filler in slot 6. Slots 7 to 46 and 54 to 76 are not set in
                     ' this method.

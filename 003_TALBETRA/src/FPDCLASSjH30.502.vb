@@ -143,7 +143,7 @@ Partial Public Class FPDCLASSjH30
                     ' Val gives 0 when the lookup returns nothing numeric.
                     JISYFDW(CInt(5), OUTCNT) = (Val(Refer2("保険者マスタ" _
                                                        , "DIV" _
-                                                       , "HCD=" & cmd("tb1_HCD")) _
+                                                       , "HCD=" & cmd("tb1_HCD") & " and TCD=" & cmd("tb1_TCD")) _
                                                   )).ToString("0")
 
                     ' Fills the gap before field 47 with 84 spaces.

@@ -402,7 +402,7 @@ Partial Public Class FPDCLASSjH30
 
                     '            保険者区分（１）
                     JISYFDW(5, OUTCNT) = (Val(Refer2("保険者マスタ", "DIV",
-                        "HCD=" & drMX("tb1_HCD"))).ToString("0"))
+                        "HCD=" & drMX("tb1_HCD") & " and TCD=" & drMX("tb1_TCD"))).ToString("0"))
 
                     '            「空白」（８４）
                     JISYFDW(6, OUTCNT) = Space(84)

@@ -361,10 +361,10 @@ Partial Public Class FPDCLASSjH30
                     ' This is the run date, not a date from the data, so output varies by the day
                     ' it is generated.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    ' The lookup is by HCD alone. Val of an empty or non-numeric result is 0,
+                    ' The lookup is by HCD and TCD. Val of an empty or non-numeric result is 0,
                     ' which writes "0". The "0" format pads only to one digit, so a value of 12
                     ' writes "12".
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & reader.Item("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & reader.Item("tb1_HCD") & " and TCD=" & reader.Item("tb1_TCD"))).ToString("0")
                     ' Fixed 84-space filler.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
                     ' Right-pads with spaces until LenB reports 10. A value whose LenB is already

@@ -107,7 +107,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(2, OUTCNT) = Val(OcmS("tb1_HCD")).ToString("000")                           '保険者番号
                     JISYFDW(3, OUTCNT) = "12"                                                                   '様式番号
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd") '処理年月日
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & OcmS("tb1_HCD"))).ToString("0") '享受施設分類コード
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & OcmS("tb1_HCD") & " and TCD=" & OcmS("tb1_TCD"))).ToString("0") '享受施設分類コード
 
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)                                   ' 　スペース
 

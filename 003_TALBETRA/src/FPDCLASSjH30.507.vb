@@ -455,9 +455,9 @@ Partial Public Class FPDCLASSjH30
                     ' This is the run date, not a stored date, so repeated runs over the same data
                     ' differ in this field.
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")  '5 作成年月日yyMMdd
-                    ' The lookup is keyed by HCD alone, not by TCD as the EXISTS filter is. Val
+                    ' The lookup is keyed by HCD and TCD as the EXISTS filter is. Val
                     ' turns a non-numeric or empty result into 0.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader("tb1_HCD"))).ToString("0") '6 保険者区分
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader("tb1_HCD") & " and TCD=" & dbReader("tb1_TCD"))).ToString("0") '6 保険者区分
 
                     ' Fixed filler of 84 spaces.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)                                        '7 FILLER

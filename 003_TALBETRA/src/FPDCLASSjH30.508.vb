@@ -161,7 +161,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd") '作成日付
                     ' Val turns a non-numeric result from Refer2 into 0, which is then written as
                     ' one digit.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & EXTRCTSR.Item("tb1_HCD"))).ToString("0") '種別　1:共済組合、2:健保組合、3:船員、4:国保組合、5:国保、 6:市町村、8:政管け
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & EXTRCTSR.Item("tb1_HCD") & " and TCD=" & EXTRCTSR.Item("tb1_TCD"))).ToString("0") '種別　1:共済組合、2:健保組合、3:船員、4:国保組合、5:国保、 6:市町村、8:政管け
                     ' This is an 84-space filler field.
                     JISYFDW(6, OUTCNT) = New String(" ", 84) 'ｽﾍﾟｰｽ
 

@@ -484,9 +484,9 @@ Partial Public Class FPDCLASSjH30
                     ' This field holds the run date, so the same input produces a different record
                     ' on another day.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    ' The insurer's DIV is looked up by HCD alone, without TCD. A result with no
+                    ' The insurer's DIV is looked up by HCD and TCD. A result with no
                     ' leading digits becomes "0" through Val.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & myReader("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & myReader("tb1_HCD") & " and TCD=" & myReader("tb1_TCD"))).ToString("0")
                     ' Slot 6 is filled with a fixed block of 84 spaces.
                     JISYFDW(6, OUTCNT) = Space(84)
 

@@ -337,7 +337,7 @@ Partial Public Class FPDCLASSjH30
                     '５　作成年月日　西暦年下二桁（YYMMDD）
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     '６　保険者区分
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rsdj1("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rsdj1("tb1_HCD") & " and TCD=" & rsdj1("tb1_TCD"))).ToString("0")
                     '７　ブランク
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
 

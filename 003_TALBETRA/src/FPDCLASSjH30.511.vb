@@ -136,7 +136,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd") '一表ヘッダ（作成日）
                     ' Looks up the insurer's DIV and writes it as a single digit. A value that is
                     ' not numeric comes out as "0".
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & odrF("tb1_HCD"))).ToString("0") '一表ヘッダ（設置主体別）
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & odrF("tb1_HCD") & " and TCD=" & odrF("tb1_TCD"))).ToString("0") '一表ヘッダ（設置主体別）
                     JISYFDW(6, OUTCNT) = Space(84) '予備
 
                     ' Pads J0001 with spaces to 10 as measured by LenB. For example, "ABC" gets 7

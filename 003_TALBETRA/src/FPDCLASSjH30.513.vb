@@ -259,7 +259,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                                  '５．交換処理年月日  和暦6桁（y1y2m1m2d1d2）
                     ' The lookup condition names only HCD. The result is formatted as a single
                     ' digit.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs1("tb1_HCD"))).ToString("0")    '６．保険者種別      1桁
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs1("tb1_HCD") & " and TCD=" & rs1("tb1_TCD"))).ToString("0")    '６．保険者種別      1桁
                     ' Filled with 84 spaces.
                     JISYFDW(6, OUTCNT) = Space(84)                                                      '７．空白            1頁を空白で初期化する
 

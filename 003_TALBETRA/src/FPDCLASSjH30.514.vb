@@ -130,7 +130,7 @@ Partial Public Class FPDCLASSjH30
                     ' gives a different record.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                      '処理日
                     ' Val turns a non-numeric lookup result into "0".
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & r9("tb1_HCD"))).ToString("0")    '政令市区分
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & r9("tb1_HCD") & " and TCD=" & r9("tb1_TCD"))).ToString("0")    '政令市区分
                     JISYFDW(6, OUTCNT) = New String(" ", 84)                               '予備(1)
                     ' Pads to width 10 as measured by LenB. A value already 10 or longer is kept
                     ' as it is.

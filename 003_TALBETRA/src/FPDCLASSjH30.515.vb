@@ -379,7 +379,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
 
                     ' 6 広域連合等保険者区分
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & MAINDR("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & MAINDR("tb1_HCD") & " and TCD=" & MAINDR("tb1_TCD"))).ToString("0")
 
                     ' 7 (予備)
                     JISYFDW(6, OUTCNT) = New String(" ", 84)

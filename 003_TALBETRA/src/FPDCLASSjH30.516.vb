@@ -433,9 +433,9 @@ Partial Public Class FPDCLASSjH30
                     ' Uses today's date as six characters, so the same data exported on another
                     ' day differs in this field.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")  'ファイル年月日
-                    ' The lookup is keyed on HCD alone. Val of an empty or non-numeric result
+                    ' The lookup is keyed on HCD and TCD. Val of an empty or non-numeric result
                     ' yields 0, which is written as "0".
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs1被("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs1被("tb1_HCD") & " and TCD=" & rs1被("tb1_TCD"))).ToString("0")
 
                     ' Field 6 is a block of 84 spaces.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)

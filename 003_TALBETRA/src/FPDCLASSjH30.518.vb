@@ -445,7 +445,7 @@ STEP2:
 
                     ' Val turns a non-numeric lookup result into 0. The "0" format writes one
                     ' digit for values 0 to 9 and more digits for larger values.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dtJISY08F21F("tb1_HCD"))).ToString("0")              '※国保・後期・衛生区分（1:市町村国保　2:国保組合　3:後期　4:その他　5:衛生　）
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dtJISY08F21F("tb1_HCD") & " and TCD=" & dtJISY08F21F("tb1_TCD"))).ToString("0")              '※国保・後期・衛生区分（1:市町村国保　2:国保組合　3:後期　4:その他　5:衛生　）
 
                     ' Field 6 is a fixed filler of 84 spaces.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)                                              'スペース

@@ -308,9 +308,9 @@ Partial Public Class FPDCLASSjH30
                     ' Run date as yyMMdd, so the same data produces a different field on a
                     ' different day.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    ' The insurer's DIV from 保険者マスタ, looked up by HCD alone and not by TCD. The
+                    ' The insurer's DIV from 保険者マスタ, looked up by HCD and TCD. The
                     ' "0" format gives one digit for 0–9 but more for larger values.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & SS01M("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & SS01M("tb1_HCD") & " and TCD=" & SS01M("tb1_TCD"))).ToString("0")
                     ' Field 6 is 84 spaces.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
 

@@ -117,7 +117,7 @@ Partial Public Class FPDCLASSjH30
                     ' Creation date is the day of the run, so identical data run on another day
                     ' gives a different record.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                 '作成年月日 AM5～10
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & drSelection("tb1_HCD"))).ToString("0")           '都道府県内保険者 AM11
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & drSelection("tb1_HCD") & " and TCD=" & drSelection("tb1_TCD"))).ToString("0")           '都道府県内保険者 AM11
                     ' Blank filler for AM12 to AM95, which is 95 - 12 + 1 = 84 characters.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)                                                                          'AM12～95
 

@@ -477,7 +477,7 @@ Partial Public Class FPDCLASSjH30
                     '4.処理年月日
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")
                     '5.保険者属性
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & joy7_myconn("tb1_HCD"))).ToString("0")  'ワーク様式5  9.保険者属性1(総数)
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & joy7_myconn("tb1_HCD") & " and TCD=" & joy7_myconn("tb1_TCD"))).ToString("0")  'ワーク様式5  9.保険者属性1(総数)
                     '6.空白
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
                     '19.1(総数) 給付件数

@@ -371,7 +371,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                   'フロッピー作成日
                     ' Val of an empty or non-numeric lookup result gives 0, which is written as
                     ' "0".
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & iRecs.Item("tb1_HCD"))).ToString("0") '計画判定
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & iRecs.Item("tb1_HCD") & " and TCD=" & iRecs.Item("tb1_TCD"))).ToString("0") '計画判定
 
                     ' Fixed 84-space filler.
                     JISYFDW(6, OUTCNT) = Space(84)                                       'ブランク

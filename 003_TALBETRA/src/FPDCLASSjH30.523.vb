@@ -148,7 +148,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(3, OUTCNT) = "06" 'データ区分        8 ( 2)
                     ' This is the run date, not the fiscal year.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd") '作成年月日      10 ( 6)
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & RS("tb1_HCD"))).ToString("0") '1:老link,2:老長寿,3:老県,0:老以外16 ( 1)
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & RS("tb1_HCD") & " and TCD=" & RS("tb1_TCD"))).ToString("0") '1:老link,2:老長寿,3:老県,0:老以外16 ( 1)
                     ' Spaces fill positions 17 to 100.
                     JISYFDW(6, OUTCNT) = New String(CChar(" "), 84) '空白              17 (84)
 

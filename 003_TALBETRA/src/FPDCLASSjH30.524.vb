@@ -375,9 +375,9 @@ Partial Public Class FPDCLASSjH30
                     ' This is the run date, not a stored value, so rerunning on another day
                     ' changes the record.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                                  '年月日
-                    ' The accounting class is looked up by HCD alone, without TCD, and written as
+                    ' The accounting class is looked up by HCD and TCD, and written as
                     ' a single digit.
-                    JISYFDW(5, OUTCNT) = (Val(Refer2("保険者マスタ", "DIV", "HCD=" & AD("tb1_HCD")))).ToString("0")    '会計区分
+                    JISYFDW(5, OUTCNT) = (Val(Refer2("保険者マスタ", "DIV", "HCD=" & AD("tb1_HCD") & " and TCD=" & AD("tb1_TCD")))).ToString("0")    '会計区分
                     ' Every count and amount below becomes 13 characters: a sign character ("0"
                     ' for zero or more, "-" for negative) followed by the absolute value in 12
                     ' zero-padded digits. For example, 56 becomes "0000000000056" and -1234

@@ -438,7 +438,7 @@ Partial Public Class FPDCLASSjH30
                     ' This is the run date, not the fiscal year, so the same data produces a
                     ' different field when run on a different day.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD") & " and TCD=" & rs("tb1_TCD"))).ToString("0")
                     JISYFDW(6, OUTCNT) = Space(84) 'ﾌｨﾗｰ
 
                     ' Text fields are padded with trailing spaces to 10, as measured by LenB.

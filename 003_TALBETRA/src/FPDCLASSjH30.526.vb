@@ -181,7 +181,7 @@ Partial Public Class FPDCLASSjH30
                     '作成年月日
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")
                     '作成区分
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & JICSQL07.Item("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & JICSQL07.Item("tb1_HCD") & " and TCD=" & JICSQL07.Item("tb1_TCD"))).ToString("0")
                     '余白
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
                     '９－１／９－２レコード

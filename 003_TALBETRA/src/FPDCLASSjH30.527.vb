@@ -258,9 +258,9 @@ Partial Public Class FPDCLASSjH30
                     ' This is the date the record is built, not a stored value, so runs on
                     ' different days produce different records.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                                                      '-- 作成日
-                    ' The group code is looked up by HCD alone, without TCD. Val turns a
+                    ' The group code is looked up by HCD and TCD. Val turns a
                     ' non-numeric result into 0, which is written as "0".
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & SqlNumber9(objReader("tb1_HCD")))).ToString("0")  '--グループコード
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & SqlNumber9(objReader("tb1_HCD")) & " and TCD=" & SqlNumber9(objReader("tb1_TCD")))).ToString("0")  '--グループコード
                     ' 84 blanks fill columns of the record that this function does not set.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)                                                  '-- 空白
 

@@ -210,7 +210,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")
                     ' Field 5 uses format "0", so its width depends on the value. Val turns an
                     ' empty or non-numeric lookup result into 0, which is written as "0".
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD") & " and TCD=" & rs("tb1_TCD"))).ToString("0")
                     ' Field 6 is a fixed block of 84 spaces.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
                     ' The label is padded with spaces to 10, as counted by LenB. A longer value is

@@ -138,7 +138,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")             '事業所FDレコード作成年月日
                     ' The "0" format gives one digit only for a DIV value of 0 to 9. Larger values
                     ' give more digits.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dc.Item("tb1_HCD"))).ToString("0")                  '事業所FD種別
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dc.Item("tb1_HCD") & " and TCD=" & dc.Item("tb1_TCD"))).ToString("0")                  '事業所FD種別
                     ' Field 6 is 84 spaces. Fields 7 to 46 and 48 to 76 are not set for this
                     ' record.
                     JISYFDW(6, OUTCNT) = Space(84)                                  'SPACE

@@ -219,7 +219,7 @@ Partial Public Class FPDCLASSjH30
                     ' widens the header.
                     Dim strHEADHIHNO As String = Val(WW("tb1_TCD")).ToString("00")  '都道府県番号
                     Dim strOLDHCD As String
-                    strOLDHCD = Refer("保険者マスタ", "OLDHCD", "HCD=" & WW("tb1_HCD"))
+                    strOLDHCD = Refer("保険者マスタ", "OLDHCD", "HCD=" & WW("tb1_HCD") & " and TCD=" & WW("tb1_TCD"))
                     If strOLDHCD = "0" Then strOLDHCD = ""
                     ' A nonzero OLDHCD replaces HCD in every record header. Both "0" and an empty
                     ' value mean the current HCD is used. The lookup filters on HCD alone, without
@@ -232,7 +232,7 @@ Partial Public Class FPDCLASSjH30
                     Dim strHEADSHISETSU As String = Date.Today.ToString("yyMMdd")
                     ' The type code stays one digit only while DIV is between 0 and 9. Val turns
                     ' an empty or non-numeric result into 0.
-                    Dim strHEADSHUBETSU As String = Val(Refer2("保険者マスタ", "DIV", "HCD=" & WW("tb1_HCD"))).ToString("0")
+                    Dim strHEADSHUBETSU As String = Val(Refer2("保険者マスタ", "DIV", "HCD=" & WW("tb1_HCD") & " and TCD=" & WW("tb1_TCD"))).ToString("0")
 
 
                     Dim decRATE1 As Decimal
@@ -271,7 +271,7 @@ Partial Public Class FPDCLASSjH30
                     strdata = strdata & Val(strHCD).ToString("000")
                     strdata = strdata & "01"   '表区分
                     strdata = strdata & Date.Today.ToString("yyMMdd")  '処理年月日
-                    strdata = strdata & Val(Refer2("保険者マスタ", "DIV", "HCD=" & WW("tb1_HCD"))).ToString("0") '種別コード
+                    strdata = strdata & Val(Refer2("保険者マスタ", "DIV", "HCD=" & WW("tb1_HCD") & " and TCD=" & WW("tb1_TCD"))).ToString("0") '種別コード
                     ' These 84 spaces bring the header to 100 characters: year 2, prefecture 2,
                     ' insurer 3, record type 2, processing date 6, type code 1.
                     strdata = strdata & New String(" "c, 84) '予備

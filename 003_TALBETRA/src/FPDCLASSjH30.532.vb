@@ -233,7 +233,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' An OLDHCD value of "0" is treated as absent, so the insurer's current HCD is
                     ' used instead.
-                    strRESULT = Refer("保険者マスタ", "OLDHCD", "HCD=" & dataReader("tb1_HCD"))
+                    strRESULT = Refer("保険者マスタ", "OLDHCD", "HCD=" & dataReader("tb1_HCD") & " and TCD=" & dataReader("tb1_TCD"))
                     If strRESULT = "0" Then strRESULT = ""
 
                     ' When an old insurer code exists it replaces the current code in the output.
@@ -248,7 +248,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' Val turns non-numeric text into 0. Format "0" gives at least one digit, so a
                     ' value of 10 or more widens the header.
-                    DIV = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dataReader("tb1_HCD"))).ToString("0")
+                    DIV = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dataReader("tb1_HCD") & " and TCD=" & dataReader("tb1_TCD"))).ToString("0")
 
                     KISORITSU = Refer2("基礎率", "率", "年度='" & dataReader("tb1_NENDO") & "'" & " AND " & "区分コード" & "=" & "13") * 100000000 + 0
 
@@ -261,7 +261,7 @@ Partial Public Class FPDCLASSjH30
                     ' 16-character key repeats on each line.
                     strOUT += "01"
                     strOUT += Date.Today.ToString("yyMMdd")
-                    strOUT += Val(Refer2("保険者マスタ", "DIV", "HCD=" & dataReader("tb1_HCD"))).ToString("0")
+                    strOUT += Val(Refer2("保険者マスタ", "DIV", "HCD=" & dataReader("tb1_HCD") & " and TCD=" & dataReader("tb1_TCD"))).ToString("0")
                     strOUT += Space(84)
 
                     ' Every amount field is 13 characters: a sign character, "0" for zero or

@@ -528,7 +528,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     ' The single digit comes from the insurer master's DIV for this HCD, converted
                     ' by Val, so a non-numeric result is written as "0".
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr.Item("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr.Item("tb1_HCD") & " and TCD=" & dr.Item("tb1_TCD"))).ToString("0")
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
 
                     ' Field 140 holds the extra value scaled by 10^8, written as a sign character

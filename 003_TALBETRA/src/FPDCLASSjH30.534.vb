@@ -230,7 +230,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     ' Val turns an empty or non-numeric lookup result into 0, so this field is
                     ' always at least one digit.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & odbc_reader1("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & odbc_reader1("tb1_HCD") & " and TCD=" & odbc_reader1("tb1_TCD"))).ToString("0")
 
                     JISYFDW(6, OUTCNT) = Space(84)
                     ' The value is padded with spaces to a LenB width of 10. A value already at or

@@ -209,8 +209,8 @@ Partial Public Class FPDCLASSjH30
                     ' Uses today's date, so two runs on different days produce different records
                     ' from the same data.
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")     '集計日付
-                    ' The lookup filters 保険者マスタ by HCD only, not by TCD.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & READDR1("tb1_HCD"))).ToString("0")         'データ識別
+                    ' The lookup filters 保険者マスタ by HCD and TCD.
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & READDR1("tb1_HCD") & " and TCD=" & READDR1("tb1_TCD"))).ToString("0")         'データ識別
                     ' This field is 84 spaces. Fields 7 to 46 and the others not assigned here
                     ' stay Nothing.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)                     '空白

@@ -310,9 +310,9 @@ Partial Public Class FPDCLASSjH30
                     ' The date the file was created is today's date, so running the same data
                     ' again on another day changes this field.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    ' The value is looked up by HCD alone in the insurer master and written as an
+                    ' The value is looked up by HCD and TCD in the insurer master and written as an
                     ' integer with no padding.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & jisyaTable1("tb1_HCD"))).ToString("0") ' 保険者区分
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & jisyaTable1("tb1_HCD") & " and TCD=" & jisyaTable1("tb1_TCD"))).ToString("0") ' 保険者区分
                     ' The spare area is a fixed 84 spaces.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84) '予備
                     '事業実施

@@ -192,7 +192,7 @@ Partial Public Class FPDCLASSjH30
                     ' This is the day the export runs, in yyMMdd form, not a value taken from the
                     ' data.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                                    '⑤回答日
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & wRs1("tb1_HCD"))).ToString("0")                        '⑥保険者区分
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & wRs1("tb1_HCD") & " and TCD=" & wRs1("tb1_TCD"))).ToString("0")                        '⑥保険者区分
                     ' This reserved area is filled with 84 spaces so later fields keep their byte
                     ' positions.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)                                                                  '予備  ANS   85      to      168    84BYTE

@@ -425,7 +425,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")
 
                     '健保・国保保険者区分
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader1("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader1("tb1_HCD") & " and TCD=" & dbReader1("tb1_TCD"))).ToString("0")
 
                     '備考(04/03/29削除)
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)

@@ -196,7 +196,7 @@ Partial Public Class FPDCLASSjH30
                     ' Today's date, so running the report on another day changes this field even
                     ' with the same data.
                     JISYFDW(4, OUTCNT) = (DateTime.Today).ToString("yyMMdd") '処理年月日
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD"))).ToString("0") '集約区分
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD") & " and TCD=" & rs("tb1_TCD"))).ToString("0") '集約区分
                     ' 84-space filler. Fields 7–46 and 49–76 are not filled by this method.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84) '予備
                     ' Pads with spaces up to 10 as measured by LenB. A value already 10 or longer

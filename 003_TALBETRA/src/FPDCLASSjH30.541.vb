@@ -321,7 +321,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     ' The insurer's DIV from 保険者マスタ, as returned by Refer2, is written without
                     ' padding, so a value of 10 or more takes two characters.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rdc("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rdc("tb1_HCD") & " and TCD=" & rdc("tb1_TCD"))).ToString("0")
                     ' This is fixed filler of 84 spaces.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
                     ' The value is scaled by 100000000 before formatting, so eight fractional

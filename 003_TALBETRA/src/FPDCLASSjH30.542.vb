@@ -217,7 +217,7 @@ Partial Public Class FPDCLASSjH30
 
                     '保険者区分
                     JISYFDW(5, OUTCNT) = _
-                        Val(Refer2("保険者マスタ", "DIV", "HCD=" & objCMD1("tb1_HCD"))).ToString("0")
+                        Val(Refer2("保険者マスタ", "DIV", "HCD=" & objCMD1("tb1_HCD") & " and TCD=" & objCMD1("tb1_TCD"))).ToString("0")
 
                     'バイト数
                     JISYFDW(6, OUTCNT) = _

@@ -192,7 +192,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     ' Format "0" pads nothing: a DIV of 0 to 9 gives one character, and a larger
                     ' value gives more.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & RS("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & RS("tb1_HCD") & " and TCD=" & RS("tb1_TCD"))).ToString("0")
                     ' Fields 7 to 46 and 54 to 76 are not written by this method.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
 

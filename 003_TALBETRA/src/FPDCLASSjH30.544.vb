@@ -197,7 +197,7 @@ Partial Public Class FPDCLASSjH30
                     ' This uses the date of the run, so the same data exported on different days
                     ' gives different records.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd") '5:6 【処理年月日】半角6桁➝【システム日付】
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & odbr("tb1_HCD"))).ToString("0") '6:7 【保険者区分】半角1桁➝（保険者区分１：健保組合　２：共済組合　３：政管金　４：国保組合）【数値】
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & odbr("tb1_HCD") & " and TCD=" & odbr("tb1_TCD"))).ToString("0") '6:7 【保険者区分】半角1桁➝（保険者区分１：健保組合　２：共済組合　３：政管金　４：国保組合）【数値】
                     ' A reserved field of 84 spaces.
                     JISYFDW(6, OUTCNT) = Space(84) '7:8 【保留】半角84桁→Null
                     'XXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXX 

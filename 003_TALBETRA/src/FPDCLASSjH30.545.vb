@@ -285,7 +285,7 @@ Partial Public Class FPDCLASSjH30
                     '作成年月日
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     '補助保険者区分
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & MyReader("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & MyReader("tb1_HCD") & " and TCD=" & MyReader("tb1_TCD"))).ToString("0")
 
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
 

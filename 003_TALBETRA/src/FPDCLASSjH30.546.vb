@@ -158,9 +158,9 @@ Partial Public Class FPDCLASSjH30
                     ' The run date goes into every record, so identical data extracted on
                     ' different days produces different output.
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")
-                    ' The lookup is keyed by HCD alone, without TCD. A non-numeric result becomes
+                    ' The lookup is keyed by HCD and TCD. A non-numeric result becomes
                     ' "0".
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & sdr("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & sdr("tb1_HCD") & " and TCD=" & sdr("tb1_TCD"))).ToString("0")
                     ' Filler of 84 spaces.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
                     ' Pads to width 10 as measured by LenB. Values already 10 or longer pass

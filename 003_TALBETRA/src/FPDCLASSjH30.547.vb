@@ -195,7 +195,7 @@ Partial Public Class FPDCLASSjH30
                 JISYFDW(2, OUTCNT) = Val(Rs.Item("tb1_HCD")).ToString("000") '④保険者等番号
                 JISYFDW(3, OUTCNT) = "07" '⑤レコード番号
                 JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd") '⑥作成年月日("YYMMDD")
-                JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & Rs.Item("tb1_HCD"))).ToString("0") '⑦保険者区分
+                JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & Rs.Item("tb1_HCD") & " and TCD=" & Rs.Item("tb1_TCD"))).ToString("0") '⑦保険者区分
                 JISYFDW(6, OUTCNT) = New String(" ", 84)
 
                 JISYFDW(47, OUTCNT) = If(modString.LenB(Rs.Item("tb1_J0001")) < 10, Rs.Item("tb1_J0001") & New String(" ", 10 - modString.LenB(Rs.Item("tb1_J0001"))), Rs.Item("tb1_J0001"))

@@ -124,7 +124,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(2, OUTCNT) = Val(mySqlDR1("tb1_HCD")).ToString("000")
                     JISYFDW(3, OUTCNT) = "08"
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & mySqlDR1("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & mySqlDR1("tb1_HCD") & " and TCD=" & mySqlDR1("tb1_TCD"))).ToString("0")
 
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
                     JISYFDW(47, OUTCNT) = If(LenB(mySqlDR1("tb1_J0001")) < 10, mySqlDR1("tb1_J0001") & New String(" "c, 10 - LenB(mySqlDR1("tb1_J0001"))), mySqlDR1("tb1_J0001"))

@@ -451,7 +451,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")  '作成年月日11～16
                     ' Val turns a non-numeric lookup result into 0, and "0" gives one digit, so
                     ' only values 0 to 9 keep this field one character wide.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rsDB1("tb1_HCD"))).ToString("0") '17
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rsDB1("tb1_HCD") & " and TCD=" & rsDB1("tb1_TCD"))).ToString("0") '17
                     ' 101 - 18 + 1 = 84 blank characters.
                     JISYFDW(6, OUTCNT) = Space(84) '空白部分 18-101
                     ' J0151 is scaled by 10^8 before formatting. For example, "0.125" gives

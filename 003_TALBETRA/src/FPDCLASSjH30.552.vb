@@ -156,7 +156,7 @@ Partial Public Class FPDCLASSjH30
                 JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                 ' The society's DIV is written as a single digit. Val turns a non-numeric value
                 ' into 0.
-                JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & DR.Item("tb1_HCD"))).ToString("0")
+                JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & DR.Item("tb1_HCD") & " and TCD=" & DR.Item("tb1_TCD"))).ToString("0")
                 ' This slot holds 84 spaces of fixed filler.
                 JISYFDW(6, OUTCNT) = New String(" ", 84)
 

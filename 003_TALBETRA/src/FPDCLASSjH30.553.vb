@@ -214,7 +214,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(2, OUTCNT) = Val(dbReader01.Item("tb1_HCD")).ToString("000") 'Val([3]データ区分　保険者コード 
                     JISYFDW(3, OUTCNT) = "04" 'Val([4]データ区分　 データの種類
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd") 'Val([5]データ区分　作成日付　西暦下２桁年月日数字６桁で作成月日を表記
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader01.Item("tb1_HCD"))).ToString("0") 'Val([6]データ区分　請求区分
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader01.Item("tb1_HCD") & " and TCD=" & dbReader01.Item("tb1_TCD"))).ToString("0") 'Val([6]データ区分　請求区分
                     JISYFDW(6, OUTCNT) = New String(" "c, 84) 'Space([7]
                     JISYFDW(47, OUTCNT) = If(LenB(dbReader01.Item("tb1_J0001")) < 10,
                                           dbReader01.Item("tb1_J0001") & New String(" "c, 10 - LenB(dbReader01.Item("tb1_J0001"))),

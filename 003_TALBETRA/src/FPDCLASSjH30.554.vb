@@ -323,7 +323,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     ' The insurer's DIV from 保険者マスタ is written with format "0", which gives one
                     ' digit for values 0 to 9 and more digits for larger ones.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & myReader.Item("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & myReader.Item("tb1_HCD") & " and TCD=" & myReader.Item("tb1_TCD"))).ToString("0")
                     ' Field 6 is always 84 spaces.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
                     ' Text fields are right-padded with spaces to a width of 10 as measured by

@@ -191,9 +191,9 @@ Partial Public Class FPDCLASSjH30
                     ' The file creation date is the day the record is built, not a value from the
                     ' data.
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")  'ファイル作成日付
-                    ' The lookup key is HCD alone, without TCD. The format "0" gives one digit for
+                    ' The lookup key is HCD and TCD. The format "0" gives one digit for
                     ' values under 10.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & SqlResr.Item("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & SqlResr.Item("tb1_HCD") & " and TCD=" & SqlResr.Item("tb1_TCD"))).ToString("0")
                     ' 84-character blank filler.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)   '空白
                     'レコードデータ

@@ -253,10 +253,10 @@ Partial Public Class FPDCLASSjH30
                     ' The creation date is the server's current date in yyMMdd form, so two runs
                     ' on different days give different rows.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd") '作成年月日
-                    ' The data division is looked up by insurer code alone and written as a single
+                    ' The data division is looked up by insurer and prefecture codes and written as a single
                     ' digit through Val, which yields 0 when the lookup text has no leading
                     ' digits.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & JISH1("tb1_HCD"))).ToString("0")  '　　データ区分
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & JISH1("tb1_HCD") & " and TCD=" & JISH1("tb1_TCD"))).ToString("0")  '　　データ区分
                     ' This is fixed filler of 84 spaces.
                     JISYFDW(6, OUTCNT) = New String(" ", 84) '84の空白
                     ' The name is padded with spaces until LenB reaches 10, so a LenB of 6 gets 4

@@ -225,7 +225,7 @@ Partial Public Class FPDCLASSjH30
 					JISYFDW(3, OUTCNT) = "08" '[帳票]
 					' The run date, so identical data yields different output on different days.
 					JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd") '[作成年月日]
-					JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD"))).ToString("0") '[H17.1添付資料41f]
+					JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD") & " and TCD=" & rs("tb1_TCD"))).ToString("0") '[H17.1添付資料41f]
 					' Fixed filler of 84 spaces.
 					JISYFDW(6, OUTCNT) = Space(84) '[H17.1添付資料41f]
 

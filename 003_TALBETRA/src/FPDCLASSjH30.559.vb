@@ -209,9 +209,9 @@ Partial Public Class FPDCLASSjH30
                     ' Two digits, so 5 becomes "05". A value over 99 gives three characters and
                     ' shifts the rest of the record.
                     Dim strTCD As String = Val(objDR("tb1_TCD")).ToString("00")
-                    ' This is looked up by HCD alone; the prefecture is not part of the condition.
+                    ' This is looked up by HCD and TCD.
                     ' A result of "0" means no old number is recorded.
-                    Dim strOLDHCD As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & objDR("tb1_HCD"))
+                    Dim strOLDHCD As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & objDR("tb1_HCD") & " and TCD=" & objDR("tb1_TCD"))
                     If strOLDHCD = "0" Then
                         strOLDHCD = ""
                     End If
@@ -225,7 +225,7 @@ Partial Public Class FPDCLASSjH30
                     Dim strSakuseiDate As String = Date.Today.ToString("yyMMdd")
                     ' One digit. A DIV of 10 or more widens the header, and text that Val cannot
                     ' read as a number becomes 0.
-                    Dim strKubun As String = Val(Refer2("保険者マスタ", "DIV", "HCD=" & objDR("tb1_HCD"))).ToString("0")
+                    Dim strKubun As String = Val(Refer2("保険者マスタ", "DIV", "HCD=" & objDR("tb1_HCD") & " and TCD=" & objDR("tb1_TCD"))).ToString("0")
                     ' The rate for this row's year, with 区分コード 09, is scaled by 100000000 so it
                     ' can be written as a whole number. A rate of 0.01234567 becomes 1234567. Any
                     ' fraction left after scaling is rounded by the 12-digit format when the field
@@ -240,7 +240,7 @@ Partial Public Class FPDCLASSjH30
                     strLine = strLine & Val(strHCD).ToString("000") '保険者番号
                     strLine = strLine & "01" 'レコード区分
                     strLine = strLine & Date.Today.ToString("yyMMdd") '作成日
-                    strLine = strLine & Val(Refer2("保険者マスタ", "DIV", "HCD=" & objDR("tb1_HCD"))).ToString("0") '区分
+                    strLine = strLine & Val(Refer2("保険者マスタ", "DIV", "HCD=" & objDR("tb1_HCD") & " and TCD=" & objDR("tb1_TCD"))).ToString("0") '区分
                     ' The header is 16 characters: year 2, prefecture 2, insurer 3, record type 2,
                     ' creation date 6 and 区分 1. With these 84 spaces, amounts start at character
                     ' 101 in all three records.

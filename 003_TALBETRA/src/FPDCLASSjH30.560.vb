@@ -283,9 +283,9 @@ Partial Public Class FPDCLASSjH30
                     ' This uses the run date rather than the fiscal year, so identical data gives
                     ' different output on different days.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                           ' 5.作成年月日
-                    ' The insurer's DIV is read from 保険者マスタ by HCD alone, and Val makes a missing
+                    ' The insurer's DIV is read from 保険者マスタ by HCD and TCD, and Val makes a missing
                     ' or non-numeric result print as "0".
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rn("tb1_HCD"))).ToString("0") ' 6.保険者区分
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rn("tb1_HCD") & " and TCD=" & rn("tb1_TCD"))).ToString("0") ' 6.保険者区分
                     ' The 84 spaces keep the header at a fixed width.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)                                    ' 7.空白
                     '------------------------------------------

@@ -248,8 +248,8 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(3, OUTCNT) = "02"       '4.条番号
                     ' The creation date is today's date, so each rerun produces different records.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")  '5.作成日
-                    ' This lookup is keyed on HCD alone, not on TCD.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & jReader.Item("tb1_HCD"))).ToString("0")    '6.データ種別
+                    ' This lookup is keyed on HCD and TCD.
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & jReader.Item("tb1_HCD") & " and TCD=" & jReader.Item("tb1_TCD"))).ToString("0")    '6.データ種別
                     JISYFDW(6, OUTCNT) = Space(84)
 
                     ' Pads with spaces until LenB reaches 10; longer values are kept whole, not

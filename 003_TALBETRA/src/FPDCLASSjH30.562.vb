@@ -315,7 +315,7 @@ Partial Public Class FPDCLASSjH30
 
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                       '--データ変換日時
 
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & fani!tb1_HCD)).ToString("0")   '--DIV
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & fani!tb1_HCD & " and TCD=" & fani!tb1_TCD)).ToString("0")   '--DIV
 
                     JISYFDW(6, OUTCNT) = New String(" ", 84)                                 '--予備
 

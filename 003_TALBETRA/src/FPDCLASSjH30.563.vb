@@ -241,9 +241,9 @@ Partial Public Class FPDCLASSjH30
                     ' This is the run date, not the fiscal year, so rerunning on another day
                     ' changes only this field.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                                          '作成年月日：システム日付　和暦6桁
-                    ' The lookup uses HCD alone, without TCD. A non-numeric result becomes 0, and
+                    ' The lookup uses HCD and TCD. A non-numeric result becomes 0, and
                     ' "0" adds no padding, so a two-digit DIV writes two characters.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & DR0("tb1_HCD"))).ToString("0")    '予備
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & DR0("tb1_HCD") & " and TCD=" & DR0("tb1_TCD"))).ToString("0")    '予備
                     ' Fields 7 to 46, 49 to 76 and 103 to 200 are not set here and stay Nothing
                     ' for this record.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)                                                    '空白

@@ -384,7 +384,7 @@ SQLEXE:
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
 
                     '地域
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dataReader!tb1_HCD)).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dataReader!tb1_HCD & " and TCD=" & dataReader!tb1_TCD)).ToString("0")
 
                     ' Field 5 above looks up 保険者マスタ by HCD alone, without TCD, and Val turns a
                     ' non-numeric result into "0". Field 6 is 84 spaces of filler.

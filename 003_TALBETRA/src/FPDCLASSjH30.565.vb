@@ -178,9 +178,9 @@ Partial Public Class FPDCLASSjH30
                     ' This is the run date, so identical data exported on different days gives
                     ' different records.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    ' The lookup uses HCD only, not TCD. The result is written with at least one
+                    ' The lookup uses HCD and TCD. The result is written with at least one
                     ' digit.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & READDR("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & READDR("tb1_HCD") & " and TCD=" & READDR("tb1_TCD"))).ToString("0")
 
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
 

@@ -362,7 +362,7 @@ Partial Public Class FPDCLASSjH30
                     '更新日付(6桁)
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")
                     '保険者種別(1桁)
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & TEMPR1("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & TEMPR1("tb1_HCD") & " and TCD=" & TEMPR1("tb1_TCD"))).ToString("0")
                     'レコード長((3桁))
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
                     '費用額　計１

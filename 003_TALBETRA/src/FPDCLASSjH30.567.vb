@@ -128,7 +128,7 @@ L30000:
                     ' field.
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")
                     ' Formatted with at least one digit. A DIV of 10 or more widens the field.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & objReader("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & objReader("tb1_HCD") & " and TCD=" & objReader("tb1_TCD"))).ToString("0")
                     ' Filler of 84 spaces.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
                     ' Padded with spaces to 10 as counted by LenB. A longer value passes through

@@ -251,9 +251,9 @@ Partial Public Class FPDCLASSjH30
                     ' Two digits, zero-padded, so 5 becomes 05. A TCD of 100 or more would take
                     ' three characters and widen the header of every record.
                     tdfken = Val(SelKIHON("tb1_TCD")).ToString("00")
-                    ' This key filters 保険者マスタ on HCD alone; TCD is not part of it. The same key
+                    ' This key filters 保険者マスタ on HCD and TCD. The same key
                     ' serves the OLDHCD and DIV lookups.
-                    Dim strKey As String = "HCD=" & SelKIHON("tb1_HCD")
+                    Dim strKey As String = "HCD=" & SelKIHON("tb1_HCD") & " and TCD=" & SelKIHON("tb1_TCD")
                     ' 旧保険者番号を得る
                     hkno = Refer("保険者マスタ", "OLDHCD", strKey)
                     ' An OLDHCD of '0' counts as having no old number.

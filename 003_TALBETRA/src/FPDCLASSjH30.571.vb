@@ -139,8 +139,8 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(3, OUTCNT) = "02"                                                            'レコード番号
                     ' The creation date is the run date, not a date from the data.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    ' The lookup keys on HCD alone, without TCD.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & tb1("tb1_HCD"))).ToString("0")
+                    ' The lookup keys on HCD and TCD.
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & tb1("tb1_HCD") & " and TCD=" & tb1("tb1_TCD"))).ToString("0")
                     JISYFDW(6, OUTCNT) = Space(84)
 
                     ' Values shorter than ten by LenB's count are padded on the right, so "ABC"

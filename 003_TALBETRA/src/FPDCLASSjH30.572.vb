@@ -473,7 +473,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
 
                     '7保険者別区分(K14)
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rsTmp("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rsTmp("tb1_HCD") & " and TCD=" & rsTmp("tb1_TCD"))).ToString("0")
 
                     'ダミー
                     JISYFDW(6, OUTCNT) = Space(84)

@@ -224,7 +224,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(3, OUTCNT) = "04"                       'レコード種別
                     ' This is the date of the run, not the fiscal year being reported.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")  '集計年月データ
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD"))).ToString("0")  '保険区分
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD") & " and TCD=" & rs("tb1_TCD"))).ToString("0")  '保険区分
                     ' Field 6 is a block of 84 spaces that holds the place of the unused fields.
                     JISYFDW(6, OUTCNT) = New String(" ", 84) ' 空き（加入者数～合計費用額(至急)後期分）
 

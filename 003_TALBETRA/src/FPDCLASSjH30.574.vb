@@ -368,10 +368,10 @@ Partial Public Class FPDCLASSjH30
                     ' Creation date from the server clock in yyMMdd: six digits, year, month and
                     ' day.
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")
-                    ' The insurer type is looked up by HCD alone, without TCD. If the looked-up
+                    ' The insurer type is looked up by HCD and TCD. If the looked-up
                     ' text has no leading digits, Val returns 0 and the field becomes "0". A value
                     ' of 10 or more prints as more than one digit.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & DigitCodeLiteral(JISmeisaiReader("tb1_HCD")))).ToString("0") '保険者種類コード
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & DigitCodeLiteral(JISmeisaiReader("tb1_HCD")) & " and TCD=" & DigitCodeLiteral(JISmeisaiReader("tb1_TCD")))).ToString("0") '保険者種類コード
                     ' 84 spaces of filler. The width is fixed by the record layout, so changing it
                     ' shifts every later field.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)  'フィラー

@@ -234,7 +234,7 @@ Partial Public Class FPDCLASSjH30
                     ' yields a different record.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                             '処理日付
                     ' The insurer's DIV from 保険者マスタ, written as one digit without padding.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs!tb1_HCD)).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs!tb1_HCD & " and TCD=" & rs!tb1_TCD)).ToString("0")
 
                     ' Slot 6 is a filler of 84 spaces.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)

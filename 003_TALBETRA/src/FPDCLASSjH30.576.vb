@@ -413,7 +413,7 @@ Partial Public Class FPDCLASSjH30
                     '情報提供年月日
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     '事業所・施設の種別
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD") & " and TCD=" & rs("tb1_TCD"))).ToString("0")
                     JISYFDW(6, OUTCNT) = Space(84)
 
 

@@ -188,7 +188,7 @@ Partial Public Class FPDCLASSjH30
                     ' Today's date becomes the creation date, e.g. "250131" for 31 January 2025.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
 
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & RS1("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & RS1("tb1_HCD") & " and TCD=" & RS1("tb1_TCD"))).ToString("0")
                     ' Field 6 is an 84-space filler.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
 

@@ -193,7 +193,7 @@ Partial Public Class FPDCLASSjH30
                     Dim 和暦年度 As String = wDate.ToString("yy")
                     ' The prefecture is written in two digits; only 0 to 99 keep the width.
                     Dim 都道府県番号 As String = Val(MyReader("tb1_TCD")).ToString("00")
-                    Dim 保険者番号 As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & MyReader("tb1_HCD"))
+                    Dim 保険者番号 As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & MyReader("tb1_HCD") & " and TCD=" & MyReader("tb1_TCD"))
                     ' The insurer number written to the file prefers OLDHCD from 保険者マスタ. A result
                     ' of "0" or "" falls back to the row's own HCD. It is then padded to three
                     ' digits, so HCD 7 with no OLDHCD becomes "007". A number above 999 widens the
@@ -208,7 +208,7 @@ Partial Public Class FPDCLASSjH30
                     Dim 処理日付 As String = wDate.ToString("yyMMdd")
                     ' DIV is written as a single digit. Values 0 to 9 keep the header at 16 key
                     ' characters; anything else widens it or adds a sign.
-                    Dim 月 As String = Val(Refer2("保険者マスタ", "DIV", "HCD=" & MyReader("tb1_HCD"))).ToString("0")
+                    Dim 月 As String = Val(Refer2("保険者マスタ", "DIV", "HCD=" & MyReader("tb1_HCD") & " and TCD=" & MyReader("tb1_TCD"))).ToString("0")
 
                     ' The base rate for the row's year with 区分コード 09 is scaled by 10^8 so that
                     ' eight decimal places survive the whole-number field. For example, 0.0975
@@ -224,7 +224,7 @@ Partial Public Class FPDCLASSjH30
                     wstr = wstr & Val(保険者番号).ToString("000")
                     wstr = wstr & "01"
                     wstr = wstr & Date.Today().ToString("yyMMdd") 'サクセイ
-                    wstr = wstr & Val(Refer2("保険者マスタ", "DIV", "HCD=" & MyReader("tb1_HCD"))).ToString("0")
+                    wstr = wstr & Val(Refer2("保険者マスタ", "DIV", "HCD=" & MyReader("tb1_HCD") & " and TCD=" & MyReader("tb1_TCD"))).ToString("0")
                     ' These 84 spaces bring the header to 100 characters. The key fields take 16:
                     ' year 2, prefecture 2, insurer 3, record type 2, date 6, DIV 1.
                     wstr = wstr & New String(" "c, 84)

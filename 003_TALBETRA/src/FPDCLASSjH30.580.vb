@@ -303,7 +303,7 @@ Partial Public Class FPDCLASSjH30
                     ' of filler. Non-numeric DIV text formats as "0" through Val.
                     JISYFDW(3, OUTCNT) = "01"
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & Rs("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & Rs("tb1_HCD") & " and TCD=" & Rs("tb1_TCD"))).ToString("0")
                     JISYFDW(6, OUTCNT) = Space(84)
                     ' Field 140 scales J0151 by 100000000 before formatting; for example 0.5
                     ' becomes 50000000, written as "0000050000000". The string is converted to a

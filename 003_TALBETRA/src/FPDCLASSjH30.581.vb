@@ -190,7 +190,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(3, OUTCNT) = "02"                                                             'レコードの種別コード'
                     JISYFDW(4, OUTCNT) = System.DateTime.Today.ToString("yyMMdd")               '処理年月日'
 
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader("tb1_HCD"))).ToString("0")    '地域区分'
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader("tb1_HCD") & " and TCD=" & dbReader("tb1_TCD"))).ToString("0")    '地域区分'
 
                     JISYFDW(6, OUTCNT) = Space(84)        '空白'
 

@@ -241,9 +241,9 @@ Partial Public Class FPDCLASSjH30
                     ' This field uses today's date, not NENDO, so running again on another day
                     ' changes it.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                                  '作成月日
-                    ' The condition passed to Refer2 filters on HCD alone. Val turns a non-numeric
+                    ' The condition passed to Refer2 filters on HCD and TCD. Val turns a non-numeric
                     ' result into 0, and format "0" always writes at least one digit.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs1.Item("tb1_HCD"))).ToString("0") '地区コード
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs1.Item("tb1_HCD") & " and TCD=" & rs1.Item("tb1_TCD"))).ToString("0") '地区コード
                     ' The filler is fixed at 84 spaces and does not depend on the data.
                     JISYFDW(6, OUTCNT) = Space(84)                                                      '空白
                     ' Record layout: positions 47 to 53 hold the J0001 label of DIV 10, then DIV

@@ -174,7 +174,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = CDate(Date.Today).ToString("yyMMdd")
                     ' The insurer class is one digit taken from the DIV of the insurer's entry in
                     ' 保険者マスタ.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & DR1("tb1_HCD"))).ToString("0") '   保険者区分
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & DR1("tb1_HCD") & " and TCD=" & DR1("tb1_TCD"))).ToString("0") '   保険者区分
 
                     ' Field 6 is an 84-space filler.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)

@@ -238,9 +238,9 @@ Partial Public Class FPDCLASSjH30
 
                     ' The creation date is the run date, not the data year.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    ' This lookup is keyed on HCD alone. If it yields empty text, Val gives 0 and
+                    ' This lookup is keyed on HCD and TCD. If it yields empty text, Val gives 0 and
                     ' the field is "0".
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & db_reader("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & db_reader("tb1_HCD") & " and TCD=" & db_reader("tb1_TCD"))).ToString("0")
 
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
 

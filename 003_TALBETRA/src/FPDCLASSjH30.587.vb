@@ -149,7 +149,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     ' A single digit comes from 保険者マスタ.DIV for this insurer. Val gives 0 for
                     ' non-numeric text.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & odr("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & odr("tb1_HCD") & " and TCD=" & odr("tb1_TCD"))).ToString("0")
                     ' A fixed block of 84 spaces.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
 

@@ -215,7 +215,7 @@ Partial Public Class FPDCLASSjH30
                     TCD = Val(OdbcDR.Item("tb1_TCD")).ToString("00")
 
                     '保険者番号
-                    HCD = Refer("保険者マスタ", "OLDHCD", "HCD=" & OdbcDR.Item("tb1_HCD"))
+                    HCD = Refer("保険者マスタ", "OLDHCD", "HCD=" & OdbcDR.Item("tb1_HCD") & " and TCD=" & OdbcDR.Item("tb1_TCD"))
                     ' Refer returning "0" is treated as no old number, so the current number is
                     ' used instead.
                     If HCD = "0" Then
@@ -232,7 +232,7 @@ Partial Public Class FPDCLASSjH30
                     WDATE = CDate(Date.Today()).ToString("yyMMdd")
 
                     '１０の位判別
-                    W5 = (Val(Refer2("保険者マスタ", "DIV", "HCD=" & OdbcDR.Item("tb1_HCD")))).ToString("0")
+                    W5 = (Val(Refer2("保険者マスタ", "DIV", "HCD=" & OdbcDR.Item("tb1_HCD") & " and TCD=" & OdbcDR.Item("tb1_TCD")))).ToString("0")
 
                     ' The rate is scaled by 10^8 so that eight decimal places survive as whole
                     ' digits. For example, 0.5 becomes 50000000 and is written as "0000050000000".
@@ -249,7 +249,7 @@ Partial Public Class FPDCLASSjH30
                     W1 = W1 & Val(WHCD).ToString("000")
                     W1 = W1 & "01"
                     W1 = W1 & CDate(Date.Today()).ToString("yyMMdd")
-                    W1 = W1 & Val(Refer2("保険者マスタ", "DIV", "HCD=" & OdbcDR.Item("tb1_HCD"))).ToString("0")
+                    W1 = W1 & Val(Refer2("保険者マスタ", "DIV", "HCD=" & OdbcDR.Item("tb1_HCD") & " and TCD=" & OdbcDR.Item("tb1_TCD"))).ToString("0")
                     ' The prefix is 2+2+3+2+6+1 = 16 characters. These 84 spaces make it 100, so
                     ' the numeric fields start at column 101 on all three lines.
                     W1 = W1 & New String(" "c, 84)

@@ -277,7 +277,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd") '作成日時
                     ' The value comes from the insurer's DIV in 保険者マスタ. Val turns an empty or
                     ' non-numeric lookup result into 0.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dRead05.Item("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dRead05.Item("tb1_HCD") & " and TCD=" & dRead05.Item("tb1_TCD"))).ToString("0")
                     ' Slot 6 is a fixed 84-space filler.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84) '空白
                     ' The prepaid amount is scaled by 100,000,000 before formatting, so 0.5

@@ -164,7 +164,7 @@ Partial Public Class FPDCLASSjH30
                     ' The run date, not NENDO, so the same data gives different records on
                     ' different days.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & reader("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & reader("tb1_HCD") & " and TCD=" & reader("tb1_TCD"))).ToString("0")
                     ' Field 6 is filled with 84 spaces.
                     JISYFDW(6, OUTCNT) = StrDup(84, " ")
                     ' Padded with spaces to 10 by LenB. A value of 10 or more is kept whole,

@@ -515,10 +515,10 @@ Partial Public Class FPDCLASSjH30
                     'データ作成日
 
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    ' DIV is looked up in 保険者マスタ by HCD alone, with one lookup for each output
+                    ' DIV is looked up in 保険者マスタ by HCD and TCD, with one lookup for each output
                     ' row, and written as at least one digit. A result with no leading digits
                     ' becomes 0 through Val.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & myReader("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & myReader("tb1_HCD") & " and TCD=" & myReader("tb1_TCD"))).ToString("0")
                     '空白
 
                     JISYFDW(6, OUTCNT) = New String(" ", 84)

@@ -141,7 +141,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(2, OUTCNT) = Val(bcmd.Item("tb1_HCD")).ToString("000")
                     JISYFDW(3, OUTCNT) = "04"
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & bcmd.Item("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & bcmd.Item("tb1_HCD") & " and TCD=" & bcmd.Item("tb1_TCD"))).ToString("0")
                     JISYFDW(6, OUTCNT) = Space(84)
 
                     JISYFDW(47, OUTCNT) = If(LenB(bcmd.Item("tb1_J0001")) < 10, bcmd.Item("tb1_J0001") & Space(10 - LenB(bcmd.Item("tb1_J0001"))), bcmd.Item("tb1_J0001"))

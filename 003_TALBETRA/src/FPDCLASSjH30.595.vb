@@ -476,9 +476,9 @@ Partial Public Class FPDCLASSjH30
                     ' This is the run date, not the data year, so the same data produces a
                     ' different header on another day.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    ' The insurer master is looked up by HCD alone. Val turns a non-numeric result
+                    ' The insurer master is looked up by HCD and TCD. Val turns a non-numeric result
                     ' into 0, which is written as "0".
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & preReader("tb1_HCD"))).ToString("0")   'DATA4=地域区分
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & preReader("tb1_HCD") & " and TCD=" & preReader("tb1_TCD"))).ToString("0")   'DATA4=地域区分
                     'データレコード
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
                     ' Pads with spaces up to width 10 as LenB measures it. A value whose LenB is

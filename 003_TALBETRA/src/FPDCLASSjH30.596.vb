@@ -161,8 +161,8 @@ Partial Public Class FPDCLASSjH30
                     ' Today's date is stamped, so running twice on different days gives different
                     ' records for the same data.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd") '前回データ更新日
-                    ' The insurer division is looked up by HCD alone, without the prefecture code.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD"))).ToString("0")
+                    ' The insurer division is looked up by HCD and TCD.
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD") & " and TCD=" & dr("tb1_TCD"))).ToString("0")
                     ' 84 spaces of filler.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
                     ' The value is padded with spaces to 10 as measured by LenB. A value already

@@ -433,9 +433,9 @@ Partial Public Class FPDCLASSjH30
                     ' Creation date is the server's current date, so rerunning on another day
                     ' changes this field.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd") '作成年月日
-                    ' The insurer's DIV is looked up by HCD alone, not by TCD and HCD as in the
+                    ' The insurer's DIV is looked up by HCD and TCD as in the
                     ' EXISTS filter, and written as a single unpadded number.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & ToSqlNumericLiteral(myReader("tb1_HCD")))).ToString("0") '共済コード
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & ToSqlNumericLiteral(myReader("tb1_HCD")) & " and TCD=" & ToSqlNumericLiteral(myReader("tb1_TCD")))).ToString("0") '共済コード
                     ' 84-space filler that keeps the later fields at fixed offsets.
                     JISYFDW(6, OUTCNT) = New String(" ", 84) '可変対応
                     '-------------------------------------------------------------

@@ -178,7 +178,7 @@ Partial Public Class FPDCLASSjH30
                     ' The creation date is the run date, not a value from the data.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                  'レコード作成日               4,5,6
                     ' Val turns a non-numeric lookup result into 0, so the field then reads "0".
-                    JISYFDW(5, OUTCNT) = (Val(Refer2("保険者マスタ", "DIV", "HCD=" & cmd("tb1_HCD")))).ToString("0")       '保険者区分       7
+                    JISYFDW(5, OUTCNT) = (Val(Refer2("保険者マスタ", "DIV", "HCD=" & cmd("tb1_HCD") & " and TCD=" & cmd("tb1_TCD")))).ToString("0")       '保険者区分       7
                     ' Field 6 is filler of 84 spaces. Fields from 7 to 46 are left unset.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
                     '' Byte数 = Asc ''

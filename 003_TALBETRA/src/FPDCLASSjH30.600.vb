@@ -409,9 +409,9 @@ Partial Public Class FPDCLASSjH30
                     ' This is the run date, not a date from the data. The same data built on
                     ' another day gives different records.
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")
-                    ' The lookup condition names only HCD, not TCD. The result is reduced to a
+                    ' The lookup condition names HCD and TCD. The result is reduced to a
                     ' single digit through Val.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD") & " and TCD=" & dr("tb1_TCD"))).ToString("0")
                     ' Slot 6 is filled with 84 spaces.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
                     ' J0151 is scaled by 100000000 before formatting, so eight decimal places

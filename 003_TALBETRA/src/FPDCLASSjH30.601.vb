@@ -193,7 +193,7 @@ Partial Public Class FPDCLASSjH30
                     '作成年月日 
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     '保険分類 
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & EDBINF1("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & EDBINF1("tb1_HCD") & " and TCD=" & EDBINF1("tb1_TCD"))).ToString("0")
                     '項目03～38 
                     JISYFDW(6, OUTCNT) = Space(84)
 

@@ -293,7 +293,7 @@ Partial Public Class FPDCLASSjH30
                     '報告年月日
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                                      '11,06 報告年月日
                     '保険者区分
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & objMDR("tb1_HCD"))).ToString("0") '17,01 保険者区分
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & objMDR("tb1_HCD") & " and TCD=" & objMDR("tb1_TCD"))).ToString("0") '17,01 保険者区分
                     'オリジナル
                     JISYFDW(6, OUTCNT) = New String(" ", 84)                                                '18,84 オリジナル
                     '療養給付費   46

@@ -242,7 +242,7 @@ Partial Public Class FPDCLASSjH30
                     '機能区分
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     'データ特定単位
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader1("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader1("tb1_HCD") & " and TCD=" & dbReader1("tb1_TCD"))).ToString("0")
                     '予備
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
                     '

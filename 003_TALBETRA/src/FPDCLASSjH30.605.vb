@@ -179,9 +179,9 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(3, OUTCNT) = "06"
                     ' This is the run date, so reruns on different days produce different records.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    ' The lookup is by HCD alone. Val turns a non-numeric result into 0, and a
+                    ' The lookup is by HCD and TCD. Val turns a non-numeric result into 0, and a
                     ' value above 9 prints more than one digit.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & NumericLiteral4(objCmd.Item("tb1_HCD")))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & NumericLiteral4(objCmd.Item("tb1_HCD")) & " and TCD=" & NumericLiteral4(objCmd.Item("tb1_TCD")))).ToString("0")
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
 
                     ' Values shorter than 10 by LenB get trailing spaces to reach 10. Longer

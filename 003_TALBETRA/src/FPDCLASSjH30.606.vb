@@ -451,10 +451,10 @@ Partial Public Class FPDCLASSjH30
                     ' This is the run date, not NENDO. Two runs on different days produce
                     ' different records here.
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")
-                    ' Refer2 is given HCD alone, while the main query matches insurers on both HCD
+                    ' Refer2 is given HCD and TCD, as the main query matches insurers on both HCD
                     ' and TCD. Val turns a non-numeric result into 0, and the "0" format always
                     ' yields at least one digit.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD") & " and TCD=" & rs("tb1_TCD"))).ToString("0")
                     ' Field 6 is filler of exactly 84 spaces.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
 

@@ -205,9 +205,9 @@ Partial Public Class FPDCLASSjH30
                     ' The run date goes into every record, so output for the same data differs
                     ' from day to day.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    ' The insurer category is looked up by HCD alone and written as a single
+                    ' The insurer category is looked up by HCD and TCD and written as a single
                     ' digit.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & adoReader("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & adoReader("tb1_HCD") & " and TCD=" & adoReader("tb1_TCD"))).ToString("0")
                     JISYFDW(6, OUTCNT) = Space(84)
                     ' Pads with spaces up to 10 as measured by LenB. Values already 10 or longer
                     ' are kept whole, not cut.

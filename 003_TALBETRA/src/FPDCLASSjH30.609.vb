@@ -244,7 +244,7 @@ Partial Public Class FPDCLASSjH30
 
                     '旧HCD
                     strOldHCD = Refer( _
-                                       "保険者マスタ", "OLDHCD", "HCD=" & objrs.Item("tb1_HCD") _
+                                       "保険者マスタ", "OLDHCD", "HCD=" & objrs.Item("tb1_HCD") & " and TCD=" & objrs.Item("tb1_TCD") _
                                      )
 
                     ' An old number of "0" means there is none.
@@ -271,7 +271,7 @@ Partial Public Class FPDCLASSjH30
 
                     '保険者区分を取得
                     strKD = Val(Refer2("保険者マスタ", "DIV", _
-                                        "HCD=" & objrs.Item("tb1_HCD"))).ToString("0")
+                                        "HCD=" & objrs.Item("tb1_HCD") & " and TCD=" & objrs.Item("tb1_TCD"))).ToString("0")
 
 
                     ' The range is chosen from the current HCD, not from ZZHOKENSHA, so an insurer
@@ -323,7 +323,7 @@ Partial Public Class FPDCLASSjH30
                     ' DIV is written as one digit; a value of 10 or more takes two characters and
                     ' shifts the rest. Val turns non-numeric text into 0.
                     SR2 += Val(Refer2("保険者マスタ", "DIV", _
-                                          "HCD=" & objrs.Item("tb1_HCD"))).ToString("0")
+                                          "HCD=" & objrs.Item("tb1_HCD") & " and TCD=" & objrs.Item("tb1_TCD"))).ToString("0")
 
                     ' 84 spaces bring the key part to 100 characters: year 2 + prefecture 2 +
                     ' insurer 3 + record number 2 + date 6 + DIV 1 = 16, plus 84.

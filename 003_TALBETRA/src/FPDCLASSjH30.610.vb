@@ -251,7 +251,7 @@ Partial Public Class FPDCLASSjH30
                     sw都道府県番号 = Val(rs("tb1_TCD")).ToString("00")
                     ' The insurer number printed is OLDHCD from 保険者マスタ when it is set. An OLDHCD
                     ' of "0" or an empty value falls back to the row's own HCD.
-                    sw保険者番号 = Refer("保険者マスタ", "OLDHCD", "HCD=" & rs("tb1_HCD"))
+                    sw保険者番号 = Refer("保険者マスタ", "OLDHCD", "HCD=" & rs("tb1_HCD") & " and TCD=" & rs("tb1_TCD"))
                     If sw保険者番号 = "0" Then
                         sw保険者番号 = ""
                     End If
@@ -268,7 +268,7 @@ Partial Public Class FPDCLASSjH30
                     ' = 0 and therefore "0". A value of 10 or more prints two digits and shifts
                     ' the record.
                     swサービス年月 = Val(Refer2("保険者マスタ", "DIV", _
-                                    "HCD=" & rs("tb1_HCD"))).ToString("0")
+                                    "HCD=" & rs("tb1_HCD") & " and TCD=" & rs("tb1_TCD"))).ToString("0")
                     Dim sw率 As String
                     ' Takes the 率 for this row's year with 区分コード 13 and multiplies it by
                     ' 100000000. For example, 0.0325 becomes 3250000 and is written as
@@ -290,7 +290,7 @@ Partial Public Class FPDCLASSjH30
                     wkSTR = wkSTR & "01"   'データ種別コード
                     wkSTR = wkSTR & Date.Today.ToString("yyMMdd")   '作成日
                     wkSTR = wkSTR & Val(Refer2("保険者マスタ", "DIV", _
-                                    "HCD=" & rs("tb1_HCD"))).ToString("0")   '新保険者番号
+                                    "HCD=" & rs("tb1_HCD") & " and TCD=" & rs("tb1_TCD"))).ToString("0")   '新保険者番号
 
                     ' The header in front of the padding is 2+2+3+2+6+1 = 16 characters (year,
                     ' prefecture, insurer, type code, creation date, DIV digit). The 84 spaces

@@ -535,7 +535,7 @@ Partial Public Class FPDCLASSjH30
                     '    5:データ期間
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     '    6:帳票区分
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD" & "=" & DR("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD" & "=" & DR("tb1_HCD") & " and TCD=" & DR("tb1_TCD"))).ToString("0")
                     '    7:情報欄(84)
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
                     '	(2)過不足額	

@@ -212,7 +212,7 @@ Partial Public Class FPDCLASSjH30
                     '
                     ' 集計対象('15)
                     '
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & readFDW("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & readFDW("tb1_HCD") & " and TCD=" & readFDW("tb1_TCD"))).ToString("0")
                     '
                     ' フィラー　('16)＋('153-717)
                     '

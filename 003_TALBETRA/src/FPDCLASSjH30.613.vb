@@ -496,8 +496,8 @@ Partial Public Class FPDCLASSjH30
 					' This is today's date, not a date from the data, so the same input run on
 					' another day gives a different record.
 					JISYFDW(4, OUTCNT) = Date.Today().ToString("yyMMdd")
-					' The DIV is looked up by HCD alone, without the prefecture.
-					JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr1("tb1_HCD"))).ToString("0")
+					' The DIV is looked up by HCD and TCD.
+					JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr1("tb1_HCD") & " and TCD=" & dr1("tb1_TCD"))).ToString("0")
 					JISYFDW(6, OUTCNT) = New String(" ", 84)										'空白
 
 					'実数

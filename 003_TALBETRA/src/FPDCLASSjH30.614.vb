@@ -189,8 +189,8 @@ Partial Public Class FPDCLASSjH30
                     ' different row.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
 
-                    ' Looked up by HCD alone. An empty result gives Val 0, so "0".
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & RS("tb1_HCD"))).ToString("0")    '広域区分
+                    ' Looked up by HCD and TCD. An empty result gives Val 0, so "0".
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & RS("tb1_HCD") & " and TCD=" & RS("tb1_TCD"))).ToString("0")    '広域区分
 
                     ' Column 6 is 84 blanks. Columns not set in this method stay Nothing.
                     JISYFDW(6, OUTCNT) = Space(84)

@@ -311,7 +311,7 @@ Partial Public Class FPDCLASSjH30
                     '項番 5.ファイル作成（更新）日(6)
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     '項番 6.運営主体区分(1)
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & myReader.Item("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & myReader.Item("tb1_HCD") & " and TCD=" & myReader.Item("tb1_TCD"))).ToString("0")
 
                     '項番 7.空白(84)
                     JISYFDW(6, OUTCNT) = Space(84)

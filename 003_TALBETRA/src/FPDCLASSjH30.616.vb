@@ -188,7 +188,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(3, OUTCNT) = "06" '様式番号
                     ' The creation date is read from the clock for each record.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd") '作成年月日
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & hRow("tb1_HCD"))).ToString("0") '保険者区分
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & hRow("tb1_HCD") & " and TCD=" & hRow("tb1_TCD"))).ToString("0") '保険者区分
 
                     ' The 84 spaces are reserved filler. Slots 7–46 and 49–76 are not set by this
                     ' method.

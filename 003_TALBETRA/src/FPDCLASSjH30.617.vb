@@ -207,9 +207,9 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(3, OUTCNT) = "07"
                     ' This is the date the file is built, not a date from the data.
                     JISYFDW(4, OUTCNT) = System.DateTime.Today.ToString("yyMMdd")
-                    ' The master lookup is keyed on HCD alone, while the EXISTS check above also
+                    ' The master lookup is keyed on HCD and TCD, as the EXISTS check above also
                     ' matches TCD. An empty result makes Val give "0".
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & OdbcDR("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & OdbcDR("tb1_HCD") & " and TCD=" & OdbcDR("tb1_TCD"))).ToString("0")
                     ' The 84 spaces keep the record at its fixed width where nothing is written.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
 

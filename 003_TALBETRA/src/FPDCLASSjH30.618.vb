@@ -180,7 +180,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(2, OUTCNT) = Val(jdr("tb1_HCD")).ToString("000") '保険者番号
                     JISYFDW(3, OUTCNT) = "08" 'ファイル番号
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd") '情報作成日(西暦年の下２桁+月+日)
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & jdr("tb1_HCD"))).ToString("0") '↓の情報が１か２か３
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & jdr("tb1_HCD") & " and TCD=" & jdr("tb1_TCD"))).ToString("0") '↓の情報が１か２か３
                     ' Field 6 is filled with 84 spaces.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84) '予備
                     ' The value is padded with spaces to a width of 10, measured with LenB. A

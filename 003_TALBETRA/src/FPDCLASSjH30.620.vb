@@ -278,7 +278,7 @@ Partial Public Class FPDCLASSjH30
                     ' This is the run date, not the report year. The same data run on another day
                     ' gives a different record.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                           '報告年月日"YY MM DD"
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & w_RD("tb1_HCD"))).ToString("0")           '組合コード
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & w_RD("tb1_HCD") & " and TCD=" & w_RD("tb1_TCD"))).ToString("0")           '組合コード
                     JISYFDW(6, OUTCNT) = New String(" ", 84)                            '空白&訂正記号"       "
                     '
                     '

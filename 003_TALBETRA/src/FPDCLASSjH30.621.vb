@@ -190,9 +190,9 @@ Partial Public Class FPDCLASSjH30
                         ' The creation date is today's date, so the same data run on another day
                         ' gives a different record.
                         JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                                      ' 作成年月日      ｙ5
-                        ' The insurer's DIV is looked up by HCD alone, without TCD, and formatted
+                        ' The insurer's DIV is looked up by HCD and TCD, and formatted
                         ' with "0".
-                        JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & myReader08.Item("tb1_HCD"))).ToString("0")             ' 区分
+                        JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & myReader08.Item("tb1_HCD") & " and TCD=" & myReader08.Item("tb1_TCD"))).ToString("0")             ' 区分
                         ' Field 6 is a fixed block of 84 spaces.
                         JISYFDW(6, OUTCNT) = New String(" ", 84)                                                                ' 空白
                         ' Length is measured with LenB, and J0001 is right-padded with spaces to

@@ -257,9 +257,9 @@ Partial Public Class FPDCLASSjH30
 					' The creation date is the local current date of the machine running this, so
 					' reruns on different days give different records.
 					JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")   ' 作成年月日     
-					' This lookup filters 保険者マスタ by HCD alone, while the main query matches both
+					' This lookup filters 保険者マスタ by HCD and TCD, as the main query matches both
 					' TCD and HCD.
-					JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader1("tb1_HCD"))).ToString("0")   ' 都道府県分類 6:市町,5:国保連,2:広連							
+					JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader1("tb1_HCD") & " and TCD=" & dbReader1("tb1_TCD"))).ToString("0")   ' 都道府県分類 6:市町,5:国保連,2:広連							
 					' Slots 7 to 46 and 54 to 76 are not written by this method. The name fields
 					' 47 to 53 are padded with spaces up to a LenB of 10, so a LenB of 6 gets 4
 					' spaces; longer names are kept whole, not cut.

@@ -334,8 +334,8 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     ' Val turns an empty or non-numeric lookup result into 0, and ToString("0")
                     ' keeps a single digit only for values under 10. The condition passed to
-                    ' Refer2 names HCD alone.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & MyRecordset("tb1_HCD"))).ToString("0")
+                    ' Refer2 names HCD and TCD.
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & MyRecordset("tb1_HCD") & " and TCD=" & MyRecordset("tb1_TCD"))).ToString("0")
                     ' Slot 6 is a blank filler of 84 characters. Slots 7 to 46, 54 to 76 and 133
                     ' to 200 are not set by this function.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)

@@ -232,10 +232,10 @@ Partial Public Class FPDCLASSjH30
                     ' This is the run date, not a value from the data, so rerunning on another day
                     ' changes this field.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    ' The insurer kind is looked up in 保険者マスタ by HCD alone, whereas the query
+                    ' The insurer kind is looked up in 保険者マスタ by HCD and TCD, as the query
                     ' filters pair HCD with TCD. Val turns empty or non-numeric text into 0,
                     ' written as "0".
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & adoR1("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & adoR1("tb1_HCD") & " and TCD=" & adoR1("tb1_TCD"))).ToString("0")
                     ' Field 6 is 84 spaces of filler. Fields 7 to 46, 54 to 76 and 133 to 200 are
                     ' not written by this function.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)

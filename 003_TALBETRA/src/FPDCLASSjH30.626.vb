@@ -133,7 +133,7 @@ Partial Public Class FPDCLASSjH30
                     ' on different days.
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")                    '作成処理年月日
                     '-- 2014/08/07
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr_Renamed("tb1_HCD"))).ToString("0")                    '事業主区分
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr_Renamed("tb1_HCD") & " and TCD=" & dr_Renamed("tb1_TCD"))).ToString("0")                    '事業主区分
                     ' Field 6 is a fixed block of 84 spaces.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
 

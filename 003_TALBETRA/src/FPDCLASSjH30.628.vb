@@ -221,7 +221,7 @@ Partial Public Class FPDCLASSjH30
                     tcd = Val(SR("tb1_TCD")).ToString("00")
 
                     'CSVデータの県内一連番号の項は、保険者番号ではなく保険者統一コードを入力する
-                    wk = Refer("保険者マスタ", "OLDHCD", "HCD=" & SR("tb1_HCD"))
+                    wk = Refer("保険者マスタ", "OLDHCD", "HCD=" & SR("tb1_HCD") & " and TCD=" & SR("tb1_TCD"))
                     '2020/09/30 保険者統一コード(119～)付与したデータは新統一番号をセット
                     If wk = "0" Then wk = ""
                     ' An OLDHCD of "0" or empty falls back to the row's own HCD.
@@ -237,7 +237,7 @@ Partial Public Class FPDCLASSjH30
                     nendo = nenGetu.ToString("yyMMdd")
 
                     '様式１～
-                    f予 = Val(Refer2("保険者マスタ", "DIV", "HCD=" & SR("tb1_HCD"))).ToString("0")
+                    f予 = Val(Refer2("保険者マスタ", "DIV", "HCD=" & SR("tb1_HCD") & " and TCD=" & SR("tb1_TCD"))).ToString("0")
 
                     'データ区分
                     dat = Refer2("基礎率", "率", "年度='" & SR("tb1_NENDO") & "'" & " AND " & "区分コード" & "=" & "09") * 100000000
@@ -259,7 +259,7 @@ Partial Public Class FPDCLASSjH30
                     WW_DATA += "01"
                     nenGetu = Date.Today
                     WW_DATA += nenGetu.ToString("yyMMdd")
-                    WW_DATA += Val(Refer2("保険者マスタ", "DIV", "HCD=" & SR("tb1_HCD"))).ToString("0")
+                    WW_DATA += Val(Refer2("保険者マスタ", "DIV", "HCD=" & SR("tb1_HCD") & " and TCD=" & SR("tb1_TCD"))).ToString("0")
                     ' Every record starts with a 16-character header and then 84 spaces, so the
                     ' numeric fields begin at column 101. The header holds the year (2),
                     ' prefecture (2), insurer (3), form (2), date (6) and DIV (1). Record 1 has 43

@@ -524,10 +524,10 @@ Partial Public Class FPDCLASSjH30
                     ' This is the run date in yyMMdd, not the data year, so the same data gives
                     ' different records on different days.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    ' This looks up DIV by HCD alone, while the main query's EXISTS matches both
+                    ' This looks up DIV by HCD and TCD, as the main query's EXISTS matches both
                     ' HCD and TCD. Val turns a non-numeric result into 0. The "0" format gives one
                     ' digit for 0-9 and more digits for larger values.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & OdbcReader_JIHON1("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & OdbcReader_JIHON1("tb1_HCD") & " and TCD=" & OdbcReader_JIHON1("tb1_TCD"))).ToString("0")
                     ' This field is 84 spaces of filler. Slots 7-46, 54-76 and 141-200 are not
                     ' written by this function and stay Nothing in each new row.
                     JISYFDW(6, OUTCNT) = Space(84)

@@ -254,7 +254,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = System.DateTime.Today.ToString("yyMMdd") '作成日
                     ' The "0" format gives one digit for 0 to 9; larger values produce more
                     ' characters.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & j100("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & j100("tb1_HCD") & " and TCD=" & j100("tb1_TCD"))).ToString("0")
                     ' Fields 7 to 46 and 49 to 76 are not set here.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
 

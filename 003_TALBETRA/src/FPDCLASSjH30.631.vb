@@ -404,7 +404,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' The "0" mask gives one character for values 0 to 9, while 10 or more
                     ' produces extra characters and shifts the columns that follow.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbsyobyo("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbsyobyo("tb1_HCD") & " and TCD=" & dbsyobyo("tb1_TCD"))).ToString("0")
 
                     ' Slot 6 is an 84-space filler. This method does not set slots 7 to 46, 54 to
                     ' 76 or 140 to 200 for the row.

@@ -145,7 +145,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")          'データ識別-作成年月日
                     ' Val turns an empty or non-numeric result into 0, so the field is always at
                     ' least one digit.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & objReader1("tb1_HCD"))).ToString("0") '保険者区分
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & objReader1("tb1_HCD") & " and TCD=" & objReader1("tb1_TCD"))).ToString("0") '保険者区分
                     ' This field is written as 84 blanks.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)                     '調製集計都道府県
                     ' Shorter values are padded with spaces to 10 by LenB. Values of 10 or more

@@ -209,7 +209,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(2, OUTCNT) = Val(MySqlDr("tb1_HCD")).ToString("000")
                     JISYFDW(3, OUTCNT) = "05"
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & MySqlDr("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & MySqlDr("tb1_HCD") & " and TCD=" & MySqlDr("tb1_TCD"))).ToString("0")
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
 
                     JISYFDW(47, OUTCNT) = If(LenB(MySqlDr("tb1_J0001")) < 10, MySqlDr("tb1_J0001") & New String(" ", 10 - LenB(MySqlDr("tb1_J0001"))), MySqlDr("tb1_J0001"))

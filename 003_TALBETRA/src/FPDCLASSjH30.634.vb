@@ -173,9 +173,9 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(3, OUTCNT) = "06"
                     ' The row is stamped with the run date, not the fiscal year.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    ' The lookup filters by HCD alone and keeps one digit. A non-numeric result
+                    ' The lookup filters by HCD and TCD and keeps one digit. A non-numeric result
                     ' becomes "0" through Val.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & odrData.Item("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & odrData.Item("tb1_HCD") & " and TCD=" & odrData.Item("tb1_TCD"))).ToString("0")
                     ' Eighty-four spaces hold the filler field's width.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
 

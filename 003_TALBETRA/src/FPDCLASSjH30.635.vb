@@ -215,9 +215,9 @@ Partial Public Class FPDCLASSjH30
                     ' This is the run date, not NENDO, so the same data written on another day
                     ' produces a different record.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    ' The insurer master is looked up by HCD alone. A missing or non-numeric
+                    ' The insurer master is looked up by HCD and TCD. A missing or non-numeric
                     ' result becomes "0" through Val.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & cm1("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & cm1("tb1_HCD") & " and TCD=" & cm1("tb1_TCD"))).ToString("0")
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
                     ' The code is padded with spaces up to 10, as counted by LenB. A value that is
                     ' already 10 or longer is kept whole, not cut.

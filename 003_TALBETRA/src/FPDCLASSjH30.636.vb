@@ -210,7 +210,7 @@ Partial Public Class FPDCLASSjH30
                     ' This field is the run date, so rerunning on the same data on another day
                     ' gives a different record.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                                                                                '集計年月
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rsdjH30("tb1_HCD"))).ToString("0")                '保険者区分
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rsdjH30("tb1_HCD") & " and TCD=" & rsdjH30("tb1_TCD"))).ToString("0")                '保険者区分
                     ' Field 6 is a filler of 84 spaces.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
 

@@ -210,7 +210,7 @@ Partial Public Class FPDCLASSjH30
                     Dim 都道府県番号 As String = Val(cmd("tb1_TCD")).ToString("00")    '[data_m("TCD")]
                     ' Where the insurer master holds an old insurer number, that number is written
                     ' in place of the current HCD. A result of "0" is treated as no old number.
-                    Dim wHCD As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & cmd("tb1_HCD"))
+                    Dim wHCD As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & cmd("tb1_HCD") & " and TCD=" & cmd("tb1_TCD"))
                     If wHCD = "0" Then wHCD = ""
                     ' Falls back to the current HCD when no old number applies. Every record of
                     ' the row uses this same value.
@@ -224,7 +224,7 @@ Partial Public Class FPDCLASSjH30
                     Dim データ作成年月日 As String = Date.Today.ToString("yyMMdd")
                     ' Formatted as a single digit. A DIV of 10 or more would widen the header by
                     ' one character.
-                    Dim DIV As String = Val(Refer2("保険者マスタ", "DIV", "HCD=" & cmd("tb1_HCD"))).ToString("0")
+                    Dim DIV As String = Val(Refer2("保険者マスタ", "DIV", "HCD=" & cmd("tb1_HCD") & " and TCD=" & cmd("tb1_TCD"))).ToString("0")
                     ' The rate is scaled by 100000000, so the file carries it with eight implied
                     ' decimal places. A rate of 0.0125 becomes 1250000 and is written as
                     ' "0000001250000". A rate with more than eight decimals keeps a fraction here,
@@ -325,7 +325,7 @@ Partial Public Class FPDCLASSjH30
                     x = x & Date.Today.ToString("yyMMdd")
                     ' The same lookup as DIV above, repeated, so it yields the same character the
                     ' second and third records use.
-                    x = x & Val(Refer2("保険者マスタ", "DIV", "HCD=" & cmd("tb1_HCD"))).ToString("0")
+                    x = x & Val(Refer2("保険者マスタ", "DIV", "HCD=" & cmd("tb1_HCD") & " and TCD=" & cmd("tb1_TCD"))).ToString("0")
                     x = x & New String(" ", 84)       '　付加情報                3-33  64-84
 
                     ' Every numeric field is 13 characters: a sign character ("0" when zero or

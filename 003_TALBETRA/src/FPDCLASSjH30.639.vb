@@ -305,9 +305,9 @@ Partial Public Class FPDCLASSjH30
                     ' This is the run date, not the fiscal year, so rerunning on another day
                     ' changes this field.
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")                          '【集計日】
-                    ' The lookup is keyed by HCD alone. Val turns non-numeric text into 0, and
+                    ' The lookup is keyed by HCD and TCD. Val turns non-numeric text into 0, and
                     ' format "0" writes a single character for values 0–9.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & Rs("tb1_HCD"))).ToString("0")              '保険者ブロック
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & Rs("tb1_HCD") & " and TCD=" & Rs("tb1_TCD"))).ToString("0")              '保険者ブロック
                     ' Field 6 is fixed filler of 84 spaces.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
 

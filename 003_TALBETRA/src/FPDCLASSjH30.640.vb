@@ -182,8 +182,8 @@ Partial Public Class FPDCLASSjH30
                     ' independent of the fiscal year.
                     JISYFDW(4, OUTCNT) = sysdate.ToString("yyMMdd")               '作成年月日
 
-                    ' Looked up by HCD alone; Val turns an empty or non-numeric result into 0.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & jdr1("tb1_HCD"))).ToString("0")   '保険者種別コード
+                    ' Looked up by HCD and TCD; Val turns an empty or non-numeric result into 0.
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & jdr1("tb1_HCD") & " and TCD=" & jdr1("tb1_TCD"))).ToString("0")   '保険者種別コード
 
                     ' Field 6 is 84 spaces. Fields 47 and 48 below are right-padded with spaces to
                     ' a LenB of 10; values of 10 or more are copied unchanged.

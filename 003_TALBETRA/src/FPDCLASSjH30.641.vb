@@ -267,7 +267,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                                                                  '作成年月日
                     ' The 保険者マスタ DIV is read by HCD. A result Val cannot read as a number
                     ' becomes "0", and a value of 10 or more keeps all its digits.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & MyOdrTB1("tb1_HCD"))).ToString("0")                '市町村コード
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & MyOdrTB1("tb1_HCD") & " and TCD=" & MyOdrTB1("tb1_TCD"))).ToString("0")                '市町村コード
                     JISYFDW(6, OUTCNT) = Space(84)                                                                                      '予備
 
 

@@ -212,8 +212,8 @@ Partial Public Class FPDCLASSjH30
                     ' days.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
 
-                    ' This lookup filters by HCD only, not by TCD as the query filter does.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & da1("tb1_HCD"))).ToString("0")                           'FPD種別コード
+                    ' This lookup filters by HCD and TCD as the query filter does.
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & da1("tb1_HCD") & " and TCD=" & da1("tb1_TCD"))).ToString("0")                           'FPD種別コード
                     JISYFDW(6, OUTCNT) = Space(84)
                     JISYFDW(47, OUTCNT) = If(LenB(da1("tb1_J0001")) < 10, da1("tb1_J0001") & Space(10 - LenB(da1("tb1_J0001"))), da1("tb1_J0001")) 'J0001
                     'J0011～J0019 424～711(12)

@@ -144,9 +144,9 @@ Partial Public Class FPDCLASSjH30
                     '06:FPD
                     JISYFDW(3, OUTCNT) = "06"
                     JISYFDW(4, OUTCNT) = System.DateTime.Today.ToString("yyMMdd")
-                    ' The insurer's DIV is looked up by HCD alone and written with no padding, so
+                    ' The insurer's DIV is looked up by HCD and TCD and written with no padding, so
                     ' a value of 10 or more takes two characters.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD" & "=" & dbReader1("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD" & "=" & dbReader1("tb1_HCD") & " and TCD=" & dbReader1("tb1_TCD"))).ToString("0")
                     ' Field 6 is 84 blanks of filler.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
 

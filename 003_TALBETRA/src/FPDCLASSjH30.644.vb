@@ -384,9 +384,9 @@ Partial Public Class FPDCLASSjH30
                     ' This is the run date, not a data date. Every record of one run carries the
                     ' same value, and a rerun on another day changes it.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    ' The insurer kind is looked up by HCD alone, while the EXISTS filter in the
+                    ' The insurer kind is looked up by HCD and TCD, as the EXISTS filter in the
                     ' first query also matches TCD. It is written with at least one digit.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & objReader1("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & objReader1("tb1_HCD") & " and TCD=" & objReader1("tb1_TCD"))).ToString("0")
                     ' The reserved area is filled with 84 spaces so that the fixed width holds.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)     '予備
 

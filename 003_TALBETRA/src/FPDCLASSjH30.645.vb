@@ -189,7 +189,7 @@ Partial Public Class FPDCLASSjH30
                     ' The creation date is the run date, not the data year.
                     JISYFDW(4, OUTCNT) = System.DateTime.Today.ToString("yyMMdd")
                     '                                                                                                                               10.作成年月日 6 
-                    JISYFDW(5, OUTCNT) = Val(Me.Refer2("保険者マスタ", "DIV", "HCD=" & readerJU.Item("tb1_HCD"))).ToString("0")		                    '06.保険者DIV	1
+                    JISYFDW(5, OUTCNT) = Val(Me.Refer2("保険者マスタ", "DIV", "HCD=" & readerJU.Item("tb1_HCD") & " and TCD=" & readerJU.Item("tb1_TCD"))).ToString("0")		                    '06.保険者DIV	1
                     ' Fixed 84-space filler for this slot. Slots not assigned in this method stay
                     ' Nothing for the row.
                     JISYFDW(6, OUTCNT) = (New String(Chr(&H20), 84))

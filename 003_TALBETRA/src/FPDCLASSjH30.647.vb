@@ -201,7 +201,7 @@ Partial Public Class FPDCLASSjH30
                     Dim tsyubetu As String = Val(reader("tb1_TCD")).ToString("00")
                     ' The old insurer code replaces the current one in the output when present. A
                     ' result of "0" counts as absent, and an absent code falls back to tb1_HCD.
-                    Dim hcode As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & reader("tb1_HCD"))
+                    Dim hcode As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & reader("tb1_HCD") & " and TCD=" & reader("tb1_TCD"))
                     If hcode = "0" Then
                         hcode = ""
                     End If
@@ -214,7 +214,7 @@ Partial Public Class FPDCLASSjH30
                     Dim S_nennn As String = SYMD.ToString("yyMMdd")
                     ' One digit. A DIV of 10 or more widens the header, and a non-numeric result
                     ' gives "0".
-                    Dim taisyou_syubetu As String = Val(Refer2("保険者マスタ", "DIV", "HCD=" & reader("tb1_HCD"))).ToString("0")
+                    Dim taisyou_syubetu As String = Val(Refer2("保険者マスタ", "DIV", "HCD=" & reader("tb1_HCD") & " and TCD=" & reader("tb1_TCD"))).ToString("0")
 
                     ' The rate is looked up by the row's own year, so a range of years can carry a
                     ' different rate on each row.
@@ -236,7 +236,7 @@ Partial Public Class FPDCLASSjH30
                     ' Record number. Records 02 and 03 follow with the same key.
                     OTXT = OTXT & "01"
                     OTXT = OTXT & Date.Today.ToString("yyMMdd")
-                    OTXT = OTXT & Val(Refer2("保険者マスタ", "DIV", "HCD=" & reader("tb1_HCD"))).ToString("0")
+                    OTXT = OTXT & Val(Refer2("保険者マスタ", "DIV", "HCD=" & reader("tb1_HCD") & " and TCD=" & reader("tb1_TCD"))).ToString("0")
                     ' The header is 16 columns: year 2, prefecture 2, insurer 3, record number 2,
                     ' date 6 and DIV 1. These 84 spaces bring it to 100, where the numeric fields
                     ' start. Records 2 and 3 use the same header.

@@ -307,7 +307,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(004, OUTCNT) = Date.Today.ToString("yyMMdd")                         '05 作成年月日
                     ' The insurer class from 保険者マスタ is written as one digit. Val turns an empty or
                     ' non-numeric result into "0".
-                    JISYFDW(005, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD"))).ToString("0")   '06 保険者区分
+                    JISYFDW(005, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD") & " and TCD=" & rs("tb1_TCD"))).ToString("0")   '06 保険者区分
                     JISYFDW(006, OUTCNT) = New String(" ", 84)                                   '07 未定義
                     ' The count from JISY08F32A is multiplied by 10^8 before formatting. For
                     ' example, "3" gives 300000000, written as "0000300000000". Like every numeric

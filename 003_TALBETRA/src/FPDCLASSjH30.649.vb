@@ -213,7 +213,7 @@ Partial Public Class FPDCLASSjH30
                     '05 作成年月日
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     '06 保険者区分
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & datardr.Item("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & datardr.Item("tb1_HCD") & " and TCD=" & datardr.Item("tb1_TCD"))).ToString("0")
                     '07 空白
                     JISYFDW(6, OUTCNT) = "".PadLeft(84)
 

@@ -442,7 +442,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(2, OUTCNT) = Val(adoRs("tb1_HCD")).ToString("000")
                     JISYFDW(3, OUTCNT) = "03"
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & adoRs("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & adoRs("tb1_HCD") & " and TCD=" & adoRs("tb1_TCD"))).ToString("0")
 
                     '空白部編集（未使用部）
                     JISYFDW(6, OUTCNT) = Space(84)

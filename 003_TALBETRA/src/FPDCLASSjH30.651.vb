@@ -170,7 +170,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     ' Formatted without padding, so the field is one character only while the
                     ' value stays below 10.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & myAdapter("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & myAdapter("tb1_HCD") & " and TCD=" & myAdapter("tb1_TCD"))).ToString("0")
 
                     ' 84 spaces of filler. The two name fields below are padded with spaces to 10
                     ' as counted by modString.LenB. Longer names are kept whole, which widens the

@@ -300,7 +300,7 @@ Partial Public Class FPDCLASSjH30
                         JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
 
                         ' 保険者区分
-                        JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & odReader.Item("tb1_HCD"))).ToString("0")
+                        JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & odReader.Item("tb1_HCD") & " and TCD=" & odReader.Item("tb1_TCD"))).ToString("0")
 
                         ' 空白
                         JISYFDW(6, OUTCNT) = New String(" ", 84)

@@ -148,7 +148,7 @@ Partial Public Class FPDCLASSjH30
                     '４．データ作成日 6 文字左詰 A(6)  "960730"
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     '５．保険者区分 1文字 A(1)
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & jisy08Cn("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & jisy08Cn("tb1_HCD") & " and TCD=" & jisy08Cn("tb1_TCD"))).ToString("0")
                     '６．空白 84 文字 A(84)  空白
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
                     'ハーフバイトカウント

@@ -271,7 +271,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd") '作成年月日(整数6)
                     ' The "0" format sets no width limit, so a value of 10 or more takes more than
                     ' one character.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & READ_JISY08F31("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & READ_JISY08F31("tb1_HCD") & " and TCD=" & READ_JISY08F31("tb1_TCD"))).ToString("0")
                     JISYFDW(6, OUTCNT) = Space(84) 'JISYFDW(7,) ~ JISYFDW(46,) はブランク
                     ' A value under 10 by LenB is padded on the right with spaces up to 10. A
                     ' value of LenB 4 gets 6 spaces. A value of 10 or more passes through

@@ -189,7 +189,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
 
                     '保険者種別
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & myReader("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & myReader("tb1_HCD") & " and TCD=" & myReader("tb1_TCD"))).ToString("0")
                     ' Field 6 is 84 spaces of filler. Amount fields 77 to 99 share one layout: "0"
                     ' for zero or positive, or "-" for negative, then the absolute value
                     ' zero-filled to at least 12 digits. For example, 5678 gives "0000000005678"

@@ -267,8 +267,8 @@ Partial Public Class FPDCLASSjH30
                     ' more would produce three digits and shift every later column.
                     cTCD = Val(MyReader("tb1_TCD")).ToString("00")
                     ' When 保険者マスタ holds an old insurer number, the output uses it in place of the
-                    ' current one. The lookup keys on HCD alone, not on HCD together with TCD.
-                    strHCD = Refer("保険者マスタ", "OLDHCD", "HCD=" & MyReader("tb1_HCD"))
+                    ' current one. The lookup keys on HCD together with TCD.
+                    strHCD = Refer("保険者マスタ", "OLDHCD", "HCD=" & MyReader("tb1_HCD") & " and TCD=" & MyReader("tb1_TCD"))
                     ' An OLDHCD of "0" means no old number, so it is handled like an empty result.
                     If strHCD = "0" Then
                         strHCD = ""
@@ -285,7 +285,7 @@ Partial Public Class FPDCLASSjH30
                     cSHORIYY = DA.ToString("yyMMdd")
                     ' DIV is written as a single character. A value of 10 or more would take two
                     ' characters and shift the record.
-                    cKIHON = Val(Refer2("保険者マスタ", "DIV", "HCD=" & MyReader("tb1_HCD"))).ToString("0")
+                    cKIHON = Val(Refer2("保険者マスタ", "DIV", "HCD=" & MyReader("tb1_HCD") & " and TCD=" & MyReader("tb1_TCD"))).ToString("0")
                     ' The rate for this row's year under 区分コード 09 is scaled by 100000000 so it can
                     ' be written as an integer field. For example 0.12345678 becomes 12345678 and
                     ' is written as 0000012345678. The result is held as a String and parsed back
@@ -311,7 +311,7 @@ Partial Public Class FPDCLASSjH30
                     '作成日付 6  作成日付＝当処理年月　　処理年月yymmdd
                     strSelect = strSelect & Date.Today.ToString("yyMMdd")
                     'DIV
-                    strSelect = strSelect & Val(Refer2("保険者マスタ", "DIV", "HCD=" & MyReader("tb1_HCD"))).ToString("0")
+                    strSelect = strSelect & Val(Refer2("保険者マスタ", "DIV", "HCD=" & MyReader("tb1_HCD") & " and TCD=" & MyReader("tb1_TCD"))).ToString("0")
                     '予備
                     strSelect = strSelect & Space(84)
 

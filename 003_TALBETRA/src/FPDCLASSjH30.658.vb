@@ -502,10 +502,10 @@ Partial Public Class FPDCLASSjH30
 
                     'レコードの取り出し
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    ' This looks up DIV in 保険者マスタ by HCD alone, without TCD. Val turns a result
+                    ' This looks up DIV in 保険者マスタ by HCD and TCD. Val turns a result
                     ' without a leading number into 0. Fields 7 to 46, 54 to 76 and 141 to 200 are
                     ' never set by this method and stay Nothing.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & odrS("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & odrS("tb1_HCD") & " and TCD=" & odrS("tb1_TCD"))).ToString("0")
 
                     '８４バイトダミー
                     JISYFDW(6, OUTCNT) = New String(" ", 84)

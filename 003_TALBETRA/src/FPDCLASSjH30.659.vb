@@ -172,9 +172,9 @@ Partial Public Class FPDCLASSjH30
                     ' This is the run date, so the same data yields different output on different
                     ' days.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    ' This lookup filters on HCD only, not on TCD. A non-numeric result is written
+                    ' This lookup filters on HCD and TCD. A non-numeric result is written
                     ' as "0".
-                    JISYFDW(5, OUTCNT) = (Val(Refer2("保険者マスタ", "DIV", "HCD=" & OdbcReader!tb1_HCD))).ToString("0")
+                    JISYFDW(5, OUTCNT) = (Val(Refer2("保険者マスタ", "DIV", "HCD=" & OdbcReader!tb1_HCD & " and TCD=" & OdbcReader!tb1_TCD))).ToString("0")
                     ' Fixed filler of 84 spaces.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
                     ' Values of 10 or more are kept whole, not truncated.

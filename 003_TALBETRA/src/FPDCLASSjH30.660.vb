@@ -419,10 +419,10 @@ Partial Public Class FPDCLASSjH30
                     ' This is the day the file is made, not a date from the data, so runs on
                     ' different days give different output for the same records.
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")
-                    ' The insurer master's DIV is looked up by HCD alone and written as one digit.
+                    ' The insurer master's DIV is looked up by HCD and TCD and written as one digit.
                     ' Val turns a non-numeric result into 0, and a value of 10 or more widens the
                     ' field.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & drJISY("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & drJISY("tb1_HCD") & " and TCD=" & drJISY("tb1_TCD"))).ToString("0")
                     ' Slot 6 is 84 spaces. Slots 7 to 46 and 54 to 76 are not written by this
                     ' method.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)            'SPACE

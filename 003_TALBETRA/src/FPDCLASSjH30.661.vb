@@ -197,7 +197,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     ' The "0" format pads nothing, so a DIV of 10 or more makes this field wider
                     ' than one character.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & ds1("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & ds1("tb1_HCD") & " and TCD=" & ds1("tb1_TCD"))).ToString("0")
                     ' This is an 84-space filler.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
                     JISYFDW(47, OUTCNT) = If(LenB(ds1("tb1_J0001")) < 10, ds1("tb1_J0001") & New String(" ", 10 - LenB(ds1("tb1_J0001"))), ds1("tb1_J0001"))

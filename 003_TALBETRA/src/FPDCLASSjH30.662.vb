@@ -315,9 +315,9 @@ Partial Public Class FPDCLASSjH30
                     ' The processing date is today's date, so a rerun on another day produces
                     ' different output for the same data.
                     JISYFDW(04, OUTCNT) = Date.Today.ToString("yyMMdd") '処理年月日
-                    ' The insurer division is looked up by HCD alone and written as a single
+                    ' The insurer division is looked up by HCD and TCD and written as a single
                     ' digit.
-                    JISYFDW(05, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD"))).ToString("0") '保険者区分(=1:都道府県,=2:政令市,=3:市区町村,=4:広域連合 
+                    JISYFDW(05, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD") & " and TCD=" & rs("tb1_TCD"))).ToString("0") '保険者区分(=1:都道府県,=2:政令市,=3:市区町村,=4:広域連合 
                     ' Fields 47 to 53 pad their ID with spaces until modString.LenB reaches 10. An
                     ' ID already at 10 or more is left as it is, which widens that field. The
                     ' summary ID goes to 47, and detail n's ID goes to 47+n.

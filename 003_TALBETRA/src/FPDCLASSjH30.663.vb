@@ -259,7 +259,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     ' The insurer's DIV from the master, as one digit. A value Val cannot read as
                     ' a number gives "0".
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & myReader1("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & myReader1("tb1_HCD") & " and TCD=" & myReader1("tb1_TCD"))).ToString("0")
 
                     ' 84 spaces as filler. Slots 7 to 46 are not set here.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)

@@ -428,7 +428,7 @@ Partial Public Class FPDCLASSjH30
                 ' This is the run date, not the fiscal year, so rerunning on another day changes
                 ' this field.
                 JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs_tb1.Item("tb1_HCD"))).ToString("0")
+                JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs_tb1.Item("tb1_HCD") & " and TCD=" & rs_tb1.Item("tb1_TCD"))).ToString("0")
                 ' Field 6 is 84 blanks. Each of the seven blocks n puts its head count at 46+n and
                 ' its eight amounts at 77+8(n-1) through 84+8(n-1), in the order J0011, J0012,
                 ' J0013, J0014, J0015, J0017, J0018, J0019. Block 1 comes from the main row (DIV

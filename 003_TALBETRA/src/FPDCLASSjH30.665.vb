@@ -220,7 +220,7 @@ Partial Public Class FPDCLASSjH30
                     ' This field is the run date, so reruns on different days produce different
                     ' records.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                '処理年月日
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD"))).ToString("0")   '教示保険者番号
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD") & " and TCD=" & rs("tb1_TCD"))).ToString("0")   '教示保険者番号
                     ' Field 6 is an 84-space filler.
                     JISYFDW(6, OUTCNT) = Space(84)
 

@@ -183,7 +183,7 @@ Partial Public Class FPDCLASSjH30
                     Dim W都道府県番号 As String = Val(datareadlogin("tb1_TCD")).ToString("00")
                     ' The master may hold an older insurer number for this HCD. If it does, that
                     ' number is the one printed, and "0" counts as none.
-                    Dim w旧保険者番号 As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & datareadlogin("tb1_HCD"))
+                    Dim w旧保険者番号 As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & datareadlogin("tb1_HCD") & " and TCD=" & datareadlogin("tb1_TCD"))
                     If w旧保険者番号 = "0" Then w旧保険者番号 = ""
                     ' For example, HCD 45 with OLDHCD 0 prints "045", and HCD 45 with OLDHCD 123
                     ' prints "123". The "000" format pads but never truncates, so a number of 1000
@@ -194,7 +194,7 @@ Partial Public Class FPDCLASSjH30
                     Dim W現在年月日 As String = Date.Today.ToString("yyMMdd")
                     ' DIV fills a one-character column. A value of 10 or more would widen the line
                     ' in the same way.
-                    Dim W処理特定番号 As String = Val(Refer2("保険者マスタ", "DIV", "HCD=" & datareadlogin("tb1_HCD"))).ToString("0")
+                    Dim W処理特定番号 As String = Val(Refer2("保険者マスタ", "DIV", "HCD=" & datareadlogin("tb1_HCD") & " and TCD=" & datareadlogin("tb1_TCD"))).ToString("0")
                     Dim w率 As Decimal
                     Dim W処理件数 As String
 
@@ -224,7 +224,7 @@ Partial Public Class FPDCLASSjH30
                     LINE = LINE & Val(w新保険者番号).ToString("000")
                     LINE = LINE & "01"
                     LINE = LINE & Date.Today.ToString("yyMMdd")
-                    LINE = LINE & Val(Refer2("保険者マスタ", "DIV", "HCD=" & datareadlogin("tb1_HCD"))).ToString("0")
+                    LINE = LINE & Val(Refer2("保険者マスタ", "DIV", "HCD=" & datareadlogin("tb1_HCD") & " and TCD=" & datareadlogin("tb1_TCD"))).ToString("0")
                     ' 84 spaces bring every record to 100 characters before its first amount.
                     LINE = LINE & New String(" "c, 84)
                     ' Each amount takes 13 characters: "0" for zero or positive, "-" for negative,

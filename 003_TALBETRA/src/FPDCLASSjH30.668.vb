@@ -203,7 +203,7 @@ Partial Public Class FPDCLASSjH30
                     '○保険者：　　　    
                     Dim W保険者番号 As String
 
-                    W保険者番号 = Refer("保険者マスタ", "OLDHCD", "HCD=" & dr("tb1_HCD")) '
+                    W保険者番号 = Refer("保険者マスタ", "OLDHCD", "HCD=" & dr("tb1_HCD") & " and TCD=" & dr("tb1_TCD")) '
                     If W保険者番号 = "0" Then
                         W保険者番号 = ""
                     End If
@@ -221,7 +221,7 @@ Partial Public Class FPDCLASSjH30
                     W作成年月日 = DateTime.Today.ToString("yyMMdd") '
 
                     Dim W証券種類 As String
-                    W証券種類 = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD"))).ToString("0")
+                    W証券種類 = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD") & " and TCD=" & dr("tb1_TCD"))).ToString("0")
 
                     Dim W基金割 As String
                     W基金割 = Refer2("基礎率", "率", "年度='" & dr("tb1_NENDO") & "'" _
@@ -241,7 +241,7 @@ Partial Public Class FPDCLASSjH30
                     '⑤：作成年月日
                     x = x & DateTime.Today.ToString("yyMMdd") '
                     '⑥：証券種類
-                    x = x & Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD"))).ToString("0")
+                    x = x & Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD") & " and TCD=" & dr("tb1_TCD"))).ToString("0")
                     '⓻：空白
                     x = x & New String(" ", 84)
                     '収入・支出をDecimal型に変換してゼロパディング

@@ -289,7 +289,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                                                                                      '利用日付
                     ' Val of the looked-up DIV, with at least one digit. Empty or non-numeric text
                     ' gives "0".
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader.Item("tb1_HCD"))).ToString("0")                                  '保険者種別     2017/03/17　データ区分２２表記
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader.Item("tb1_HCD") & " and TCD=" & dbReader.Item("tb1_TCD"))).ToString("0")                                  '保険者種別     2017/03/17　データ区分２２表記
                     ' Slot 140, on the line below, uses the maximum-stay value scaled by
                     ' 100000000, keeping eight fractional digits. For example, 3.5 becomes
                     ' "0000350000000". If LBUF150 is Nothing, Decimal.Parse of it throws. The

@@ -205,7 +205,7 @@ Partial Public Class FPDCLASSjH30
                     ' This depends on the run date, so running the same data on another day gives
                     ' different records.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd") '報告作成日
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD"))).ToString("0") '保険者国保
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD") & " and TCD=" & dr("tb1_TCD"))).ToString("0") '保険者国保
                     ' Fields 7 to 46 and 49 to 76 are never set and stay Nothing.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84) 'フィラー
 

@@ -170,7 +170,7 @@ Partial Public Class FPDCLASSjH30
                     ' records on different days.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                                              '09-14桁  作成年月日
                     ' Val turns a non-numeric result into 0, so this field then reads "0".
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & WwReader1("tb1_HCD"))).ToString("0")       '15桁  データ種別 1:事業内容等情報、2:現年度決算状況等情報、3:過年度決算状況等情報、4:一般事業824データ
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & WwReader1("tb1_HCD") & " and TCD=" & WwReader1("tb1_TCD"))).ToString("0")       '15桁  データ種別 1:事業内容等情報、2:現年度決算状況等情報、3:過年度決算状況等情報、4:一般事業824データ
                     ' Fills positions 16 to 99, which is exactly 84 characters.
                     JISYFDW(6, OUTCNT) = StrDup(84, " ")                                                                  '16-99桁  予備
 

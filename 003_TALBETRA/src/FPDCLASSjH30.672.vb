@@ -369,7 +369,7 @@ Partial Public Class FPDCLASSjH30
                     ' The insurer's DIV from 保険者マスタ is formatted with at least one digit. An empty
                     ' lookup result becomes "0" through Val, and a value of 10 or more gives two
                     ' digits.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & MyTbl("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & MyTbl("tb1_HCD") & " and TCD=" & MyTbl("tb1_TCD"))).ToString("0")
                     ' Field 6 is 84 spaces reserved. Fields 7 to 46 and 54 to 76 are not set here.
                     JISYFDW(6, OUTCNT) = Space(84)              '予備
 

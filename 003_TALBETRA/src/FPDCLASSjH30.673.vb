@@ -209,7 +209,7 @@ Partial Public Class FPDCLASSjH30
                     ' Creation date is the day the report runs, not a stored value.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd") ' 報告データ作成年月日 65-70
                     ' Format "0" writes at least one digit, so a missing value becomes "0".
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rsj.Item("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rsj.Item("tb1_HCD") & " and TCD=" & rsj.Item("tb1_TCD"))).ToString("0")
                     ' Fixed block of 84 spaces.
                     JISYFDW(6, OUTCNT) = New String(" ", 84) ' 空白
 

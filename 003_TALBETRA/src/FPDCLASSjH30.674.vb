@@ -318,8 +318,8 @@ Partial Public Class FPDCLASSjH30
                     ' This is the run date, so the same data exported on different days differs in
                     ' this field.
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")
-                    ' DIV is looked up by HCD alone, and Val turns a non-numeric result into 0.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr広域!tb1_HCD)).ToString("0")
+                    ' DIV is looked up by HCD and TCD, and Val turns a non-numeric result into 0.
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr広域!tb1_HCD & " and TCD=" & dr広域!tb1_TCD)).ToString("0")
                     ' Field 6 is a blank filler of 84 characters.
                     JISYFDW(6, OUTCNT) = Space(84)
                     ' Fields 47 to 53 hold J0001 of the DIV 28 row and of sections 1 to 6. Each is

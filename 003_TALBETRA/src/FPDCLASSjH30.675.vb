@@ -249,7 +249,7 @@ Partial Public Class FPDCLASSjH30
 
                     '   2：地域における被保険者の合計(本表が組合の場合のみ）
                     'データ区分
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & RS("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & RS("tb1_HCD") & " and TCD=" & RS("tb1_TCD"))).ToString("0")
                     '予備
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
 

@@ -262,7 +262,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                                    '処理年月日
                     ' Val turns an empty or non-numeric lookup result into 0, written as "0". The
                     ' format gives at least one digit and no padding.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & CDW("tb1_HCD"))).ToString("0")         '種別区分番号
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & CDW("tb1_HCD") & " and TCD=" & CDW("tb1_TCD"))).ToString("0")         '種別区分番号
 
                     ' Slot 6 is an 84-space filler. This method never sets slots 7-46, 54-76 or
                     ' 141-200, so they remain Nothing.

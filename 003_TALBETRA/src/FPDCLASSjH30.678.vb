@@ -174,7 +174,7 @@ Partial Public Class FPDCLASSjH30
                     ' This is the run date, so the same data gives different output on
                     ' different days.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & sqlRd("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & sqlRd("tb1_HCD") & " and TCD=" & sqlRd("tb1_TCD"))).ToString("0")
                     ' Slot 6 is an 84-blank filler. Slots not assigned here remain Nothing for
                     ' this record.
                     JISYFDW(6, OUTCNT) = Space(84)

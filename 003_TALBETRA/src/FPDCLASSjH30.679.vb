@@ -488,9 +488,9 @@ Partial Public Class FPDCLASSjH30
                     ' This is the date of the run, not of the data, so the same data gives a
                     ' different field on another day.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    ' The insurer's DIV is looked up by HCD alone, without TCD. Val turns an
+                    ' The insurer's DIV is looked up by HCD and TCD. Val turns an
                     ' empty or non-numeric result into 0, and "0" writes at least one digit.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & OdrData("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & OdrData("tb1_HCD") & " and TCD=" & OdrData("tb1_TCD"))).ToString("0")
                     ' This filler is always 84 spaces, holding the record's width up to the
                     ' next filled field.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)

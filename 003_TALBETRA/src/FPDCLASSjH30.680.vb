@@ -200,7 +200,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' Val turns a result without leading digits into 0, so this field then falls
                     ' back to "0".
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD") & " and TCD=" & dr("tb1_TCD"))).ToString("0")
 
                     ' Field 6 is 84 spaces of filler.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)

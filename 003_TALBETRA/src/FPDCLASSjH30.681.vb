@@ -480,7 +480,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' Val turns lookup text it cannot read as a number into 0, so this slot then
                     ' holds "0".
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & objrd1("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & objrd1("tb1_HCD") & " and TCD=" & objrd1("tb1_TCD"))).ToString("0")
 
                     JISYFDW(6, OUTCNT) = New String(" "c, 84) 'データは84まで
 

@@ -164,7 +164,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     ' This is one digit from the insurer's 保険者マスタ DIV. Val turns non-numeric text
                     ' into 0.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & NumericCode7(CStr(OdbcDataReader1("tb1_HCD")), "HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & NumericCode7(CStr(OdbcDataReader1("tb1_HCD")), "HCD") & " and TCD=" & NumericCode7(CStr(OdbcDataReader1("tb1_TCD")), "TCD"))).ToString("0")
                     ' Field 6 is a block of 84 spaces.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
 

@@ -195,7 +195,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                                              '4  :作成日
                     ' Val turns a non-numeric or empty lookup result into 0, which is written as
                     ' "0".
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & DR("tb1_HCD"))).ToString("0")    '5  :種別
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & DR("tb1_HCD") & " and TCD=" & DR("tb1_TCD"))).ToString("0")    '5  :種別
                     ' Fixed 84-space filler; the field width must stay unchanged.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)                                                       '6  :予備
 

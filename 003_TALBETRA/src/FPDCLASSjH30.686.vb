@@ -266,7 +266,7 @@ Partial Public Class FPDCLASSjH30
                     p1_TCD = Val(RS("tb1_TCD")).ToString("00")
 
                     '旧保険者番号　保険者マスタの旧保険者番号があればそちらを優先して出力
-                    Dim w旧保険者番号 As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & RS("tb1_HCD"))
+                    Dim w旧保険者番号 As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & RS("tb1_HCD") & " and TCD=" & RS("tb1_TCD"))
                     ' An old number of "0" counts as none, so the current insurer number from the
                     ' row is used instead. The "000" format then pads it, so 5 becomes "005".
                     If w旧保険者番号 = "0" Then w旧保険者番号 = ""
@@ -281,7 +281,7 @@ Partial Public Class FPDCLASSjH30
                     p1_処理年月日 = Date.Today.ToString("yyMMdd")             '報告書作成日 
 
                     '保険者区分
-                    p1_保険者区分 = Val(Refer2("保険者マスタ", "DIV", "HCD=" & RS("tb1_HCD"))).ToString("0")
+                    p1_保険者区分 = Val(Refer2("保険者マスタ", "DIV", "HCD=" & RS("tb1_HCD") & " and TCD=" & RS("tb1_TCD"))).ToString("0")
 
                     '基礎率
                     w基礎率 = Refer2("基礎率", "率", "年度='" & RS("tb1_NENDO") & "'" & " AND " & "区分コード" & "=" & "09") * 100000000 + 0
@@ -307,7 +307,7 @@ Partial Public Class FPDCLASSjH30
                     stOUTrec = stOUTrec & Date.Today.ToString("yyMMdd")
                     ' This is the same lookup as p1_保険者区分 and must give the same digit as records
                     ' 02 and 03.
-                    stOUTrec = stOUTrec & Val(Refer2("保険者マスタ", "DIV", "HCD=" & RS("tb1_HCD"))).ToString("0")
+                    stOUTrec = stOUTrec & Val(Refer2("保険者マスタ", "DIV", "HCD=" & RS("tb1_HCD") & " and TCD=" & RS("tb1_TCD"))).ToString("0")
 
                     stOUTrec = stOUTrec & Space(84)
 

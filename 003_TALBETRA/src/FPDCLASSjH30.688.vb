@@ -207,7 +207,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' Val(...).ToString("0") writes the result of Refer2 as a whole number with no
                     ' padding.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & readFH("tb1_HCD"))).ToString("0")           '地域区分　　１
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & readFH("tb1_HCD") & " and TCD=" & readFH("tb1_TCD"))).ToString("0")           '地域区分　　１
 
                     ' 84 spaces, shown in the trailing comment as 8 + 76.
                     JISYFDW(6, OUTCNT) = New String(Chr(32), 84)           'ブランク　　８+７６

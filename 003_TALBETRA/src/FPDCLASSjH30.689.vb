@@ -443,7 +443,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = System.DateTime.Today.ToString("yyMMdd")            '作成年月日 6
                     ' Val yields 0 when the looked-up text does not start with a number, so the
                     ' field then comes out as "0".
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & カーソル13("tb1_HCD"))).ToString("0")  '保険者区分
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & カーソル13("tb1_HCD") & " and TCD=" & カーソル13("tb1_TCD"))).ToString("0")  '保険者区分
                     JISYFDW(6, OUTCNT) = Space(84)
 
                     ' Pads the text with spaces to width 10 as measured by LenB. Text already 10

@@ -206,8 +206,8 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(3, OUTCNT) = "04"                                                            '_データ区分
                     ' Stamp of the run date, not the data year.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    ' The lookup is keyed by HCD alone, without TCD.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & SS("tb1_HCD"))).ToString("0")     '_区分
+                    ' The lookup is keyed by HCD and TCD.
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & SS("tb1_HCD") & " and TCD=" & SS("tb1_TCD"))).ToString("0")     '_区分
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)                                            '_空白
                     ' Pads with spaces up to a LenB of 10. Values already at 10 or more are kept
                     ' whole, not truncated.

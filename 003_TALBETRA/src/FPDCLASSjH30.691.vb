@@ -359,7 +359,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     ' Val turns a non-numeric or empty result into 0. The format adds no padding,
                     ' so a value of 10 or more takes two characters.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & OdrData1("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & OdrData1("tb1_HCD") & " and TCD=" & OdrData1("tb1_TCD"))).ToString("0")
                     ' Fixed 84-space filler.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
 

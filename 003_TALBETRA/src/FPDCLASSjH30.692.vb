@@ -168,8 +168,8 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(3, OUTCNT) = "06"
                     ' Creation date is today's date as yyMMdd, not the fiscal year.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    ' The lookup is by HCD alone. A non-numeric result becomes 0 through Val.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & OdDr("tb1_HCD"))).ToString("0")
+                    ' The lookup is by HCD and TCD. A non-numeric result becomes 0 through Val.
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & OdDr("tb1_HCD") & " and TCD=" & OdDr("tb1_TCD"))).ToString("0")
                     ' 84 spaces of filler.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
 

@@ -197,7 +197,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(2, OUTCNT) = Val(dt("tb1_HCD")).ToString("000")
                     JISYFDW(3, OUTCNT) = "07"
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dt("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dt("tb1_HCD") & " and TCD=" & dt("tb1_TCD"))).ToString("0")
                     JISYFDW(6, OUTCNT) = Space(84)
                     If LenB(dt("tb1_J0001")) < 10 Then
                         JISYFDW(47, OUTCNT) = dt("tb1_J0001") & Space(10 - LenB(dt("tb1_J0001")))

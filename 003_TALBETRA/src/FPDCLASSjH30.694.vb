@@ -194,8 +194,8 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(3, OUTCNT) = "08"
                     ' The creation date is the server's current date as yyMMdd.
                     JISYFDW(4, OUTCNT) = System.DateTime.Today.ToString("yyMMdd")
-                    ' The DIV is looked up by HCD alone and written as a single digit.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader!tb1_HCD)).ToString("0")
+                    ' The DIV is looked up by HCD and TCD and written as a single digit.
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader!tb1_HCD & " and TCD=" & dbReader!tb1_TCD)).ToString("0")
                     ' Field 6 is a block of 84 spaces.
                     JISYFDW(6, OUTCNT) = Space(84)
 

@@ -239,7 +239,7 @@ Partial Public Class FPDCLASSjH30
                     ' If the insurer master gives an old insurer number, it replaces the current
                     ' one in the output. A result of "0" is treated the same as none, and the
                     ' row's own HCD is used.
-                    HCD = Refer("保険者マスタ", "OLDHCD", "HCD=" & dr("tb1_HCD"))
+                    HCD = Refer("保険者マスタ", "OLDHCD", "HCD=" & dr("tb1_HCD") & " and TCD=" & dr("tb1_TCD"))
                     If HCD = "0" Then
                         HCD = ""
                     End If
@@ -262,7 +262,7 @@ Partial Public Class FPDCLASSjH30
                     ' Formatted with "0", so the division code takes one character only while it
                     ' stays between 0 and 9. Ten or more makes the header 101 characters and every
                     ' record one longer.
-                    HDIV = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD"))).ToString("0")
+                    HDIV = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD") & " and TCD=" & dr("tb1_TCD"))).ToString("0")
 
 
                     ' The 基礎率 rate for this row's year, scaled to eight implied decimal places.
@@ -275,7 +275,7 @@ Partial Public Class FPDCLASSjH30
                     ' and 03.
                     OutString = ""
                     '区分コード
-                    OutString = OutString & DateTime.Parse(dr("tb1_NENDO")).ToString("yy") & TCD & Val(wHCD).ToString("000") & "01" & DateTime.Today.ToString("yyMMdd") & Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD"))).ToString("0") & New String(" "c, 84)
+                    OutString = OutString & DateTime.Parse(dr("tb1_NENDO")).ToString("yy") & TCD & Val(wHCD).ToString("000") & "01" & DateTime.Today.ToString("yyMMdd") & Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD") & " and TCD=" & dr("tb1_TCD"))).ToString("0") & New String(" "c, 84)
 
                     ' Each amount takes 13 characters: a sign character ("0" when zero or
                     ' positive, "-" when negative) followed by the absolute value padded to 12

@@ -563,7 +563,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                                          'C(6)
 
                     '６．審査支払機関コード
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", ("DIV"), "HCD=" & odrA("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", ("DIV"), "HCD=" & odrA("tb1_HCD") & " and TCD=" & odrA("tb1_TCD"))).ToString("0")
                     '　２･ブランク
                     JISYFDW(6, OUTCNT) = New String(" ", 84)              ''C)84)
 

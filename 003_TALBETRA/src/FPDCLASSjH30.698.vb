@@ -242,9 +242,9 @@ Partial Public Class FPDCLASSjH30
                     ' The base date is the day the file is built, not a value from the data, so
                     ' running it again on another day gives different records.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                  '基準年月日
-                    ' The form division is looked up by insurer number only, without the
+                    ' The form division is looked up by insurer number and
                     ' prefecture.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & cn("tb1_HCD"))).ToString("0")     '様式区分
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & cn("tb1_HCD") & " and TCD=" & cn("tb1_TCD"))).ToString("0")     '様式区分
                     ' Field 6 is 84 spaces of filler. Fields that this method does not set stay
                     ' Nothing.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)

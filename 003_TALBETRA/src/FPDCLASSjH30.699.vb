@@ -447,7 +447,7 @@ Partial Public Class FPDCLASSjH30
                     '作成年月日
                     JISYFDW(4, OUTCNT) = System.DateTime.Today.ToString("yyMMdd")
                     '審査支払機関等又は保険者区分
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & DR1("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & DR1("tb1_HCD") & " and TCD=" & DR1("tb1_TCD"))).ToString("0")
                     '空白
                     JISYFDW(6, OUTCNT) = LSet("", 84)
 

@@ -262,7 +262,7 @@ Partial Public Class FPDCLASSjH30
                     ''*** 作成日付
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     ''*** 処理区分
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & reader1("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & reader1("tb1_HCD") & " and TCD=" & reader1("tb1_TCD"))).ToString("0")
                     ''*** その他
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
                     ''*** 保険者事業所名称

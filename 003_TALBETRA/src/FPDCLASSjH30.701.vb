@@ -234,7 +234,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = System.DateTime.Today.ToString("yyMMdd")
                     ' Val turns a non-numeric lookup result into 0. The "0" format adds no
                     ' padding, so a two-digit DIV would be written as two characters.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & readds("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & readds("tb1_HCD") & " and TCD=" & readds("tb1_TCD"))).ToString("0")
                     ' 84 spaces of filler. Fields 7 to 46 and 54 to 76 are not set by this
                     ' function.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)                                                '予備２

@@ -143,7 +143,7 @@ Partial Public Class FPDCLASSjH30
                     ' This is the run date, not data, so identical input yields different output
                     ' on different days.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")               '交換情報識別番号     5  10-15
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & MyReader1("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & MyReader1("tb1_HCD") & " and TCD=" & MyReader1("tb1_TCD"))).ToString("0")
                     ' Positions 16 to 99 give 99 - 16 + 1 = 84 blanks.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)                         '空白                 6 16-99
 

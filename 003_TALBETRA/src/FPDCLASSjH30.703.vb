@@ -321,10 +321,10 @@ Partial Public Class FPDCLASSjH30
                     ' clock at the time of writing. Records from one run started just before
                     ' midnight can carry two different dates.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                                        '作成年月日
-                    ' The insurer class is looked up by HCD alone, and the result goes through Val
+                    ' The insurer class is looked up by HCD and TCD, and the result goes through Val
                     ' and the "0" format, so it is written as a whole number. A lookup result that
                     ' does not start with a digit is written as "0".
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & sr.Item("tb1_HCD"))).ToString("0")     '保険者区分(構成市町村)
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & sr.Item("tb1_HCD") & " and TCD=" & sr.Item("tb1_TCD"))).ToString("0")     '保険者区分(構成市町村)
                     ' A fixed block of 84 spaces fills position 6 so that the later fields land at
                     ' their expected offsets.
                     JISYFDW(6, OUTCNT) = Space(84)

@@ -221,9 +221,9 @@ Partial Public Class FPDCLASSjH30
                     ' output on different days.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
 
-                    ' The insurer type is looked up in 保険者マスタ by HCD only. Val turns an empty
+                    ' The insurer type is looked up in 保険者マスタ by HCD and TCD. Val turns an empty
                     ' result into 0.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dataRead1("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dataRead1("tb1_HCD") & " and TCD=" & dataRead1("tb1_TCD"))).ToString("0")
 
                     ' Field 6 is a blank filler of 84 spaces.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)

@@ -209,7 +209,7 @@ Partial Public Class FPDCLASSjH30
                     w_TCD = Val(tdbReader("tb1_TCD")).ToString("00")
 
                     '''保険者番号
-                    w_SKBCSV1 = Refer("保険者マスタ", "OLDHCD", "HCD=" & tdbReader("tb1_HCD"))
+                    w_SKBCSV1 = Refer("保険者マスタ", "OLDHCD", "HCD=" & tdbReader("tb1_HCD") & " and TCD=" & tdbReader("tb1_TCD"))
                     If w_SKBCSV1 = "0" Then
                         w_SKBCSV1 = ""
                     End If
@@ -223,7 +223,7 @@ Partial Public Class FPDCLASSjH30
                     w_SKBCSV2 = DateTime.Today.ToString("yyMMdd")
 
                     '''負担区分
-                    w_FKYDIV = Val(Refer2("保険者マスタ", "DIV", "HCD=" & tdbReader("tb1_HCD"))).ToString("0")
+                    w_FKYDIV = Val(Refer2("保険者マスタ", "DIV", "HCD=" & tdbReader("tb1_HCD") & " and TCD=" & tdbReader("tb1_TCD"))).ToString("0")
 
                     Dim JsRate As String
 
@@ -233,7 +233,7 @@ Partial Public Class FPDCLASSjH30
                     ' used by records 02 and 03. Both paths must produce the same year,
                     ' prefecture, insurer, date and burden class, so that the three records of one
                     ' row share one key.
-                    OUTSTR = "" : OUTSTR += DateTime.Parse(tdbReader("tb1_NENDO")).ToString("yy") : OUTSTR += Val(tdbReader("tb1_TCD")).ToString("00") : OUTSTR += Val(w_HCD).ToString("000") : OUTSTR += "01" : OUTSTR += DateTime.Today.ToString("yyMMdd") : OUTSTR += Val(Refer2("保険者マスタ", "DIV", "HCD=" & tdbReader("tb1_HCD"))).ToString("0")
+                    OUTSTR = "" : OUTSTR += DateTime.Parse(tdbReader("tb1_NENDO")).ToString("yy") : OUTSTR += Val(tdbReader("tb1_TCD")).ToString("00") : OUTSTR += Val(w_HCD).ToString("000") : OUTSTR += "01" : OUTSTR += DateTime.Today.ToString("yyMMdd") : OUTSTR += Val(Refer2("保険者マスタ", "DIV", "HCD=" & tdbReader("tb1_HCD") & " and TCD=" & tdbReader("tb1_TCD"))).ToString("0")
 
                     ' Every record is exactly 1024 characters before its CRLF. It starts with a
                     ' 16-character key: 2 year, 2 prefecture, 3 insurer, 2 record type, 6 creation

@@ -260,9 +260,9 @@ Partial Public Class FPDCLASSjH30
                     ' different days.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
 
-                    ' Looked up by HCD alone, not by prefecture. The "0" format gives at least one
+                    ' Looked up by HCD and TCD. The "0" format gives at least one
                     ' digit and keeps every digit of a larger value.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD"))).ToString("0")    '施設区分
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD") & " and TCD=" & rs("tb1_TCD"))).ToString("0")    '施設区分
                     ' 84 blanks fill this position in the layout.
                     JISYFDW(6, OUTCNT) = Space(84)
 

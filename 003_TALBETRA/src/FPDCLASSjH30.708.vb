@@ -149,9 +149,9 @@ Partial Public Class FPDCLASSjH30
                     ' This is the run date, not a data date, so output built from the same data
                     ' differs between days.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    ' The division is looked up by HCD alone, without TCD, and is written with at
+                    ' The division is looked up by HCD and TCD, and is written with at
                     ' least one digit.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbreader.Item("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbreader.Item("tb1_HCD") & " and TCD=" & dbreader.Item("tb1_TCD"))).ToString("0")
 
                     '項目名設定
                     JISYFDW(6, OUTCNT) = New String(" ", 84)

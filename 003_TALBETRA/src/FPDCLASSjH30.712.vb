@@ -142,7 +142,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     ' Val turns a non-numeric lookup result into 0. The "0" format adds no
                     ' padding.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & Dr("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & Dr("tb1_HCD") & " and TCD=" & Dr("tb1_TCD"))).ToString("0")
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
 
                     ' Pads to 10 by LenB's count. Longer values are kept whole, not cut.

@@ -351,7 +351,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     '	インデックス	X(2)
                     JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV",
-                                                    "HCD=" & rs("tb1_HCD"))).ToString("0")
+                                                    "HCD=" & rs("tb1_HCD") & " and TCD=" & rs("tb1_TCD"))).ToString("0")
                     '	（空白）	X(84)
                     JISYFDW(6, OUTCNT) = Space(84)
 

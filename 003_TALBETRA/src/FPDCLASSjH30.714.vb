@@ -155,9 +155,9 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(3, OUTCNT) = "08"
                     ' This is the run date, not the fiscal year.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                                      ''    年月日
-                    ' The insurer division is looked up by HCD alone, without the prefecture, and
+                    ' The insurer division is looked up by HCD and TCD, and
                     ' reduced to one digit.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr01("tb1_HCD"))).ToString("0")         ''    保険者区分
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr01("tb1_HCD") & " and TCD=" & dr01("tb1_TCD"))).ToString("0")         ''    保険者区分
                     ' Fields 7 to 46 and 49 to 76 are not set here, so this 84-space filler and
                     ' the fields that follow are the only content in that span.
                     JISYFDW(6, OUTCNT) = Space(84)

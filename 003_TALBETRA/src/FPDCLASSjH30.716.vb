@@ -244,7 +244,7 @@ Partial Public Class FPDCLASSjH30
                     ' An OLDHCD of "0" means there is none. When an old code is set, it replaces
                     ' HCD in every header of the row; for example, HCD 123 with OLDHCD 45 writes
                     ' "045".
-                    w_hcd1 = Refer("保険者マスタ", "OLDHCD", "HCD=" & dcReader("tb1_HCD"))
+                    w_hcd1 = Refer("保険者マスタ", "OLDHCD", "HCD=" & dcReader("tb1_HCD") & " and TCD=" & dcReader("tb1_TCD"))
                     If w_hcd1 = "0" Then
                         w_hcd1 = ""
                     End If
@@ -257,7 +257,7 @@ Partial Public Class FPDCLASSjH30
                     w_hdate = c.ToString("yyMMdd")
                     ' DIV occupies one column, and Val gives 0 when the value is empty or
                     ' non-numeric.
-                    w_div = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dcReader("tb1_HCD"))).ToString("0")
+                    w_div = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dcReader("tb1_HCD") & " and TCD=" & dcReader("tb1_TCD"))).ToString("0")
 
                     ' This is the base rate for category 13 of the row's year, scaled by 100000000
                     ' so that eight implied decimals survive as an integer; for example, 0.0825
@@ -277,7 +277,7 @@ Partial Public Class FPDCLASSjH30
 
                     strLINE &= DateTime.Today.ToString("yyMMdd")
 
-                    strLINE &= Val(Refer2("保険者マスタ", "DIV", "HCD=" & dcReader("tb1_HCD"))).ToString("0")
+                    strLINE &= Val(Refer2("保険者マスタ", "DIV", "HCD=" & dcReader("tb1_HCD") & " and TCD=" & dcReader("tb1_TCD"))).ToString("0")
 
                     strLINE &= Space(84)
 

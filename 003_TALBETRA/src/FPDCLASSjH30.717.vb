@@ -612,9 +612,9 @@ Partial Public Class FPDCLASSjH30
                     ' field 4 on another day.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     ' Val turns the looked-up DIV into a number, giving 0 for non-numeric text,
-                    ' and "0" writes at least one digit. The lookup is keyed by HCD alone, unlike
+                    ' and "0" writes at least one digit. The lookup is keyed by HCD and TCD, like
                     ' the EXISTS check, which also matches TCD.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & RS1.Item("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & RS1.Item("tb1_HCD") & " and TCD=" & RS1.Item("tb1_TCD"))).ToString("0")
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
 
                     ' J0151 is scaled by 10^8, so eight decimal places survive as integer digits.

@@ -263,8 +263,8 @@ Partial Public Class FPDCLASSjH30
                     ' Stamped with the run date, so identical data produces different output on
                     ' different days.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    ' The insurer type is looked up by HCD alone and written as a single digit.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & objReader("tb1_HCD"))).ToString("0")  '１:国保組合 ２:協会けんぽ ３:組合健保 ４:その他
+                    ' The insurer type is looked up by HCD and TCD and written as a single digit.
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & objReader("tb1_HCD") & " and TCD=" & objReader("tb1_TCD"))).ToString("0")  '１:国保組合 ２:協会けんぽ ３:組合健保 ４:その他
 
                     ' Field 6 is a fixed 84-space filler.
                     JISYFDW(6, OUTCNT) = Space(84)

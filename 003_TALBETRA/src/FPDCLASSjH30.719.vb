@@ -289,10 +289,10 @@ Partial Public Class FPDCLASSjH30
                     ' Run date as six characters, yyMMdd, taken from the server clock when each
                     ' row is built.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    ' The insurer type is looked up by HCD alone, not by TCD and HCD as the EXISTS
+                    ' The insurer type is looked up by HCD and TCD as the EXISTS
                     ' check above does. ToString("0") applies no padding, so a value of 10 or more
                     ' writes two characters instead of one.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & adoRsTOKUTEI("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & adoRsTOKUTEI("tb1_HCD") & " and TCD=" & adoRsTOKUTEI("tb1_TCD"))).ToString("0")
                     '--
                     JISYFDW(6, OUTCNT) = StrDup(84, " ")
                     '--

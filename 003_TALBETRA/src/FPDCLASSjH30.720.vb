@@ -210,7 +210,7 @@ Partial Public Class FPDCLASSjH30
                     ' This stamps the server's local date on the record as six digits: two each
                     ' for year, month and day.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                           '5.データ作成年月日
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & tb1("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & tb1("tb1_HCD") & " and TCD=" & tb1("tb1_TCD"))).ToString("0")
                     ' 保険者名
                     JISYFDW(6, OUTCNT) = Space(84)
                     'データ項目情報

@@ -274,7 +274,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")             ' データ作成月日
                     ' Val maps an empty or non-numeric result to 0, and format "0" writes a single
                     ' digit only for values under 10.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & jODR("tb1_HCD"))).ToString("0") ' 規模（総括表報告）／公務員区分（F票報告）
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & jODR("tb1_HCD") & " and TCD=" & jODR("tb1_TCD"))).ToString("0") ' 規模（総括表報告）／公務員区分（F票報告）
 
                     ' 2013/5/1  add start --------------------------------------------------------- 
                     JISYFDW(6, OUTCNT) = New String(" ", 84)                    ' 他保険者との併給に関する事項を除く

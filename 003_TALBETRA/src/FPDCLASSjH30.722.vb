@@ -187,7 +187,7 @@ Partial Public Class FPDCLASSjH30
                     '5	「データの基準日」項目
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     '6	「連合会番号」項目
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & DR("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & DR("tb1_HCD") & " and TCD=" & DR("tb1_TCD"))).ToString("0")
                     '7	空白項目
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
                     '8	【J09現】「貸借対照表科目　」項目

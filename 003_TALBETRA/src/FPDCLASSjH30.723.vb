@@ -421,7 +421,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
 
                     '【管内管外区分】
-                    JISYFDW(5, OUTCNT) = CDbl(Val(Refer2("保険者マスタ", "DIV", "HCD=" & KID.Item("tb1_HCD")))).ToString("0")
+                    JISYFDW(5, OUTCNT) = CDbl(Val(Refer2("保険者マスタ", "DIV", "HCD=" & KID.Item("tb1_HCD") & " and TCD=" & KID.Item("tb1_TCD")))).ToString("0")
 
                     ' Fields 0 to 5 above form the header. The year is the last two digits of
                     ' NENDO, and the prefecture and insurer codes are zero-padded to 2 and 3

@@ -185,7 +185,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
 
                     ' The format "0" does no padding, so a value of 10 or more widens this field.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & RS("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & RS("tb1_HCD") & " and TCD=" & RS("tb1_TCD"))).ToString("0")
 
                     ' Slot 6 is 84 spaces. Slot 47 pads the count with spaces to 10 bytes by LenB,
                     ' and longer values are kept whole rather than cut.

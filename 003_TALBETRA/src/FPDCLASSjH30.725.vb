@@ -145,7 +145,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(3, OUTCNT) = "09"      'カテゴリコード
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")     '報告作成日
                     ' Val turns an empty or non-numeric lookup result into 0.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & RS("tb1_HCD"))).ToString("0")        '出荷予定フラグ
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & RS("tb1_HCD") & " and TCD=" & RS("tb1_TCD"))).ToString("0")        '出荷予定フラグ
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)       'ダミー 
 
 

@@ -167,7 +167,7 @@ Partial Public Class FPDCLASSjH30
                     Dim w_TCD As String = Val(DR01("tb1_TCD")).ToString("00")
                     '保険者番号
                     Dim w_HCD As String = Refer("保険者マスタ",
-                                               "OLDHCD", "HCD=" & DR01("tb1_HCD"))
+                                               "OLDHCD", "HCD=" & DR01("tb1_HCD") & " and TCD=" & DR01("tb1_TCD"))
                     If w_HCD = "0" Then
                         w_HCD = ""
                     End If
@@ -180,7 +180,7 @@ Partial Public Class FPDCLASSjH30
                     Dim w_works_date As String = Date.Today.ToString("yyMMdd")
                     '区分
                     Dim w_work1 As String = Val(Refer2("保険者マスタ", "DIV",
-                                                      "HCD=" & DR01("tb1_HCD"))).ToString("0")
+                                                      "HCD=" & DR01("tb1_HCD") & " and TCD=" & DR01("tb1_TCD"))).ToString("0")
                     Dim w_work2 As String = Refer2("基礎率",
                                              "率",
                                              "年度=" & "'" & DR01("tb1_NENDO") & "'" & " AND " & "区分コード" & "=" & "13") * 100000000
@@ -193,7 +193,7 @@ Partial Public Class FPDCLASSjH30
                     w_RESULT = w_RESULT & "01"
                     w_RESULT = w_RESULT & Date.Today.ToString("yyMMdd")
                     w_RESULT = w_RESULT & Val(Refer2("保険者マスタ", "DIV",
-                                                     "HCD=" & DR01("tb1_HCD"))).ToString("0")
+                                                     "HCD=" & DR01("tb1_HCD") & " and TCD=" & DR01("tb1_TCD"))).ToString("0")
                     '空白設定
                     w_RESULT = w_RESULT & New String(Microsoft.VisualBasic.ChrW(Microsoft.VisualBasic.AscW(" ")), 84)
 

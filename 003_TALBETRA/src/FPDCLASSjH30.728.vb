@@ -474,10 +474,10 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(2, OUTCNT) = Val(dbReader("tb1_HCD")).ToString("000")
                     JISYFDW(3, OUTCNT) = "01"
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    ' DIV of 保険者マスタ is looked up by HCD alone, without TCD. Val returns 0 for
+                    ' DIV of 保険者マスタ is looked up by HCD and TCD. Val returns 0 for
                     ' empty or non-numeric text, so such a lookup result gives "0". The format "0"
                     ' keeps every digit, so a value of 10 or more is wider than one character.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader("tb1_HCD") & " and TCD=" & dbReader("tb1_TCD"))).ToString("0")
 
                     ' Field 6 is an 84-space filler. Every amount field below is a sign character
                     ' ("0" for zero or positive, "-" for negative) followed by the absolute value

@@ -200,7 +200,7 @@ Partial Public Class FPDCLASSjH30
                     ' Taken per record, so records written across midnight can carry different
                     ' dates.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                                          ' 4 処理年月日
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & RS("tb1_HCD"))).ToString("0") ' 5 市町村国保区分
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & RS("tb1_HCD") & " and TCD=" & RS("tb1_TCD"))).ToString("0") ' 5 市町村国保区分
                     JISYFDW(6, OUTCNT) = New String(" ", 84)                                                    ' N84 ' 6 ブランク
 
                     ' Padded with spaces to 10 only when shorter. Longer names pass through

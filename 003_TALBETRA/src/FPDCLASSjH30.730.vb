@@ -279,7 +279,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")             '処理年度（ow+m+d) 
                     ' Val turns a non-numeric or empty lookup result into 0, which is written as
                     ' "0".
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & RS1Data("tb1_HCD"))).ToString("0") 'データ区分（ow*********) 
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & RS1Data("tb1_HCD") & " and TCD=" & RS1Data("tb1_TCD"))).ToString("0") 'データ区分（ow*********) 
                     ' The filler is 84 spaces.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)                       'フィラー
 

@@ -216,9 +216,9 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(3, OUTCNT) = "04"
                     ' Creation date is the server's local date at run time, as yyMMdd.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    ' The DIV lookup filters 保険者マスタ on HCD alone, not on TCD. The format "0" gives
+                    ' The DIV lookup filters 保険者マスタ on HCD and TCD. The format "0" gives
                     ' no padding, so a value of 10 or more widens the field.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & myreadertb1("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & myreadertb1("tb1_HCD") & " and TCD=" & myreadertb1("tb1_TCD"))).ToString("0")
                     ' Field 6 is 84 spaces.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
                     ' Pads J0001 with spaces up to 10 as measured by LenB. Longer values are

@@ -256,7 +256,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(3, OUTCNT) = "05"                                                       'レコード番号(05)
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                              '作成年月日
                     '20140425著作権対応
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & DR1("tb1_HCD"))).ToString("0")                        '著作権(0.契約書　1.なし)20140425
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & DR1("tb1_HCD") & " and TCD=" & DR1("tb1_TCD"))).ToString("0")                        '著作権(0.契約書　1.なし)20140425
                     ' Field 6 is always 84 blank characters, whatever the data.
                     JISYFDW(6, OUTCNT) = Space(84)                                                  '保険者サイン
 

@@ -174,9 +174,9 @@ Partial Public Class FPDCLASSjH30
                     ' The run date, so identical input produces different output on different
                     ' days.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    ' The DIV lookup is by HCD alone. Val makes a missing or non-numeric result
+                    ' The DIV lookup is by HCD and TCD. Val makes a missing or non-numeric result
                     ' "0".
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & myReader1("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & myReader1("tb1_HCD") & " and TCD=" & myReader1("tb1_TCD"))).ToString("0")
                     ' Filler that keeps later fields at fixed offsets.
                     JISYFDW(6, OUTCNT) = Space(84)
                     ' Pads to 10 as measured by LenB. Longer values pass through untruncated,

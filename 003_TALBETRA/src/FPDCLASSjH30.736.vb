@@ -398,7 +398,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                    'データ作成年月日
                     ' Val turns a non-numeric result into 0. The "0" format gives exactly one
                     ' digit only for values 0 to 9.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader("tb1_HCD"))).ToString("0") '支払機関等区分
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader("tb1_HCD") & " and TCD=" & dbReader("tb1_TCD"))).ToString("0") '支払機関等区分
                     ' Field 6 is 84 blanks. This function leaves fields 7 to 46, 54 to 76 and 141
                     ' to 200 unset.
                     JISYFDW(6, OUTCNT) = Space(84)

@@ -223,7 +223,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     ' Val makes a non-numeric or empty lookup result 0, so this field is always a
                     ' plain number.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & depreader("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & depreader("tb1_HCD") & " and TCD=" & depreader("tb1_TCD"))).ToString("0")
 
                     '■空白部分セット---------------------------------------------
                     JISYFDW(6, OUTCNT) = Space(84)

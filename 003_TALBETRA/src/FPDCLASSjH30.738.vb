@@ -369,7 +369,7 @@ Partial Public Class FPDCLASSjH30
                         JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")  '05.作成年月日
                         ' Val turns a looked-up value with no leading digits into 0, so this field
                         ' then becomes "0" instead of failing.
-                        JISYFDW(5, OUTCNT) = CStr(Val(Refer2("保険者マスタ", "DIV", "HCD=" & DR("tb1_HCD"))).ToString("0"))          '06.区域区分
+                        JISYFDW(5, OUTCNT) = CStr(Val(Refer2("保険者マスタ", "DIV", "HCD=" & DR("tb1_HCD") & " and TCD=" & DR("tb1_TCD"))).ToString("0"))          '06.区域区分
                         JISYFDW(6, OUTCNT) = Space(84)                                                                                     '07.空白項目
                         ' Names shorter than 10, as measured by modString.LenB, are right-padded
                         ' with spaces to 10. Longer names are kept whole, not cut, and widen the

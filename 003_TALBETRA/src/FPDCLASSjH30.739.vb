@@ -171,7 +171,7 @@ Partial Public Class FPDCLASSjH30
                     ' record.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     ' Val maps a non-numeric lookup result to 0, which is written as "0".
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & cmd1("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & cmd1("tb1_HCD") & " and TCD=" & cmd1("tb1_TCD"))).ToString("0")
                     ' Field 6 is always 84 spaces.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
                     ' Pads with spaces up to width 10 as measured by LenB. Values of width 10 or

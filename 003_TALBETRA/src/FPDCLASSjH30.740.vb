@@ -441,7 +441,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd") 'データ基準日(10-15)
                     ' Val turns an empty or non-numeric lookup result into 0. A value of 10 or
                     ' more prints two digits and widens the one-character field.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & Rs("tb1_HCD"))).ToString("0") '保険者区分（16–16)
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & Rs("tb1_HCD") & " and TCD=" & Rs("tb1_TCD"))).ToString("0") '保険者区分（16–16)
                     ' Positions 17 to 100 are 100 − 17 + 1 = 84 characters.
                     JISYFDW(6, OUTCNT) = New String(" ", 84) '予備(17-100)
 

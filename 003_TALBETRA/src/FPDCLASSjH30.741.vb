@@ -226,9 +226,9 @@ Partial Public Class FPDCLASSjH30
                     ' The creation date is taken from today, so reruns on different days give
                     ' different records.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    ' The condition passed to Refer2 names HCD only, with no TCD. The result
+                    ' The condition passed to Refer2 names HCD and TCD. The result
                     ' is written as a single digit.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rec("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rec("tb1_HCD") & " and TCD=" & rec("tb1_TCD"))).ToString("0")
                     ' Eighty-four blanks fill the area between the header fields and the data
                     ' fields.
                     JISYFDW(6, OUTCNT) = Space(84)

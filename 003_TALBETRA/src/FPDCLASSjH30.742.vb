@@ -488,9 +488,9 @@ Partial Public Class FPDCLASSjH30
                     ' This is today's date, not the data year. Every record from one run shares
                     ' it, and a rerun on another day changes it.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                                          '5.磁気番号 5
-                    ' DIV is looked up in 保険者マスタ by HCD alone, without TCD. The "0" format writes
+                    ' DIV is looked up in 保険者マスタ by HCD and TCD. The "0" format writes
                     ' at least one digit.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr09("tb1_HCD"))).ToString("0")  '6.区分ｺｰﾄﾞ 6
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr09("tb1_HCD") & " and TCD=" & dr09("tb1_TCD"))).ToString("0")  '6.区分ｺｰﾄﾞ 6
                     ' Slot 6 is filled with exactly 84 spaces so the positions after it do not
                     ' shift.
                     JISYFDW(6, OUTCNT) = Space(84)                                                               '7.予備 7

@@ -220,7 +220,7 @@ Partial Public Class FPDCLASSjH30
                     bw_TCD = Val(rsQuery.Item("tb1_TCD")).ToString("00")
                     ' An old insurer code in 保険者マスタ replaces HCD in the output. A stored "0" is
                     ' treated the same as no old code.
-                    bw_OLDHCD = Refer("保険者マスタ", "OLDHCD", "HCD=" & rsQuery.Item("tb1_HCD"))
+                    bw_OLDHCD = Refer("保険者マスタ", "OLDHCD", "HCD=" & rsQuery.Item("tb1_HCD") & " and TCD=" & rsQuery.Item("tb1_TCD"))
                     If bw_OLDHCD = "0" Then
                         bw_OLDHCD = ""
                     End If
@@ -234,7 +234,7 @@ Partial Public Class FPDCLASSjH30
                     bw_Today = Date.Today.ToString("yyMMdd")
                     ' DIV is written as one digit, and non-numeric text becomes 0 through Val. A
                     ' value of 10 or more gives two characters and widens the header past 16.
-                    bw_Div = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rsQuery.Item("tb1_HCD"))).ToString("0")
+                    bw_Div = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rsQuery.Item("tb1_HCD") & " and TCD=" & rsQuery.Item("tb1_TCD"))).ToString("0")
                     ' The base rate for the row's fiscal year is scaled by 10^8 and then written
                     ' like an amount. For example, 0.00123 becomes 123000, written as
                     ' "0000000123000". The value is held as a string and converted back to a
@@ -250,7 +250,7 @@ Partial Public Class FPDCLASSjH30
                     strOUT += Val(bw_HCDSrc).ToString("000")
                     strOUT += "01"
                     strOUT += Date.Today.ToString("yyMMdd")
-                    strOUT += Val(Refer2("保険者マスタ", "DIV", "HCD=" & rsQuery.Item("tb1_HCD"))).ToString("0")
+                    strOUT += Val(Refer2("保険者マスタ", "DIV", "HCD=" & rsQuery.Item("tb1_HCD") & " and TCD=" & rsQuery.Item("tb1_TCD"))).ToString("0")
                     ' The header fields take 2+2+3+2+6+1 = 16 characters, and these 84 spaces
                     ' bring the header to 100. The first field therefore starts at character 101
                     ' in every record. This holds only while the year, prefecture, insurer and

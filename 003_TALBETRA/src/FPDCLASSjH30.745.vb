@@ -522,7 +522,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(2, OUTCNT) = Val(dc("tb1_HCD")).ToString("000")     '保険者番号
                     JISYFDW(3, OUTCNT) = "01"                                   '戸籍
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")          '戸籍編集年月日
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dc("tb1_HCD"))).ToString("0")            '日
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dc("tb1_HCD") & " and TCD=" & dc("tb1_TCD"))).ToString("0")            '日
                     JISYFDW(6, OUTCNT) = New String(" ", 84)    '終了
                     '２－３　総括表（単位は全て円）
                     '被用者保険等の被保険者等の計は総括表の月平均、その内訳は１－２の被用者保険の月平均被保険者数の集計値

@@ -101,7 +101,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(3, OUTCNT) = "02"
                     ' This is the run date, not a date from the data.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & DR.Item("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & DR.Item("tb1_HCD") & " and TCD=" & DR.Item("tb1_TCD"))).ToString("0")
                     ' Field 6 is 84 spaces; fields 7 to 76 are left unset.
                     JISYFDW(6, OUTCNT) = (New String(" "c, 84))
                     ' Each amount becomes a sign character plus twelve digits, e.g. 1234 →

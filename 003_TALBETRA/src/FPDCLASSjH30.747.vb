@@ -332,7 +332,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")      '作成日付  2013/05/13
                     ' This field is Val of the Refer2 result with at least one digit, so a result
                     ' with no leading digits gives "0".
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & adoR1("tb1_HCD"))).ToString("0") '保険者種別  2013/05/13
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & adoR1("tb1_HCD") & " and TCD=" & adoR1("tb1_TCD"))).ToString("0") '保険者種別  2013/05/13
                     ' Field 6 is always 84 blanks. The code fields 47 to 53 are padded with spaces
                     ' to a width of 10, as measured by LenB. A code whose LenB is already 10 or
                     ' more is written unchanged, not cut.

@@ -80,7 +80,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                            ' ヘッダー(5項目目) :実施年月日(YYMMDD)
 
                     '保険者種別②
-                    JISYFDW(5, OUTCNT) = (Val(Refer2("保険者マスタ", "DIV", "HCD=" & drs("tb1_HCD")))).ToString("0")
+                    JISYFDW(5, OUTCNT) = (Val(Refer2("保険者マスタ", "DIV", "HCD=" & drs("tb1_HCD") & " and TCD=" & drs("tb1_TCD")))).ToString("0")
 
                     '★「空白」項目数６で作成
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)    ' 空白６項目(47~52項目)  

@@ -383,7 +383,7 @@ Partial Public Class FPDCLASSjH30
                     ' The insurer's DIV from 保険者マスタ passes through Val and the "0" format. A value
                     ' with no leading digits becomes "0", and a fraction is rounded to a whole
                     ' number.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD") & " and TCD=" & rs("tb1_TCD"))).ToString("0")
                     ' This is an 84-space filler field.
                     JISYFDW(6, OUTCNT) = Space(84)
 

@@ -72,8 +72,8 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(2, OUTCNT) = Val(OdbcReader("tb1_HCD")).ToString("000")       '保険者番号
                     JISYFDW(3, OUTCNT) = "06"                                             'データ識別
                     JISYFDW(4, OUTCNT) = System.DateTime.Today.ToString("yyMMdd")         '作成年月日
-                    ' The lookup matches on insurer number alone and is formatted to one digit.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & OdbcReader("tb1_HCD"))).ToString("0")         '国保連合会コード
+                    ' The lookup matches on insurer and prefecture codes and is formatted to one digit.
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & OdbcReader("tb1_HCD") & " and TCD=" & OdbcReader("tb1_TCD"))).ToString("0")         '国保連合会コード
                     JISYFDW(6, OUTCNT) = StrDup(84, " ") '空白              X(84) 
 
                     ' Each amount is a sign character plus 12 zero-padded digits: 56 gives

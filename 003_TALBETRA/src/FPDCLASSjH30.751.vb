@@ -531,7 +531,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
 
                     '保険者区分 今回追加
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & objAdoKIHON02.Item("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & objAdoKIHON02.Item("tb1_HCD") & " and TCD=" & objAdoKIHON02.Item("tb1_TCD"))).ToString("0")
 
                     'ｸﾘｯﾌﾟ区分 スペース 
                     JISYFDW(6, OUTCNT) = Space(84)

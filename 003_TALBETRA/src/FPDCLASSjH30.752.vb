@@ -92,7 +92,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")
                     ' Val gives 0 for a non-numeric division, and format "0" yields a single digit
                     ' only for 0 to 9.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & r("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & r("tb1_HCD") & " and TCD=" & r("tb1_TCD"))).ToString("0")
                     JISYFDW(6, OUTCNT) = Space(84)
                     ' Each amount becomes 13 characters: a sign ("0" for zero or positive, "-" for
                     ' negative) followed by the absolute value in 12 zero-padded digits. For

@@ -244,7 +244,7 @@ Partial Public Class FPDCLASSjH30
                     ' When the insurer master holds an old insurer code, that code replaces HCD in
                     ' the file. The query filters, the ordering and the later lookups by HCD still
                     ' use the current code.
-                    Dim FMTE_HCD1 As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & reader("tb1_HCD"))
+                    Dim FMTE_HCD1 As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & reader("tb1_HCD") & " and TCD=" & reader("tb1_TCD"))
 
                     ' A stored old code of "0" counts as having no old code, so the current HCD is
                     ' written.
@@ -266,7 +266,7 @@ Partial Public Class FPDCLASSjH30
                     Dim SAKUSIN As String = Date.Today.ToString("yyMMdd")
                     ' Val turns a blank or non-numeric division code into 0, which is then written
                     ' as "0".
-                    Dim n As String = Val(Refer2("保険者マスタ", "DIV", "HCD=" & reader("tb1_HCD"))).ToString("0")
+                    Dim n As String = Val(Refer2("保険者マスタ", "DIV", "HCD=" & reader("tb1_HCD") & " and TCD=" & reader("tb1_TCD"))).ToString("0")
                     '----------------------------------------------------------
                     '全体基礎データ作成
                     '基礎率（年度16/03搭載）
@@ -287,7 +287,7 @@ Partial Public Class FPDCLASSjH30
                     OutRecord &= DateTime.Today.ToString("yyMMdd")
                     ' This is the same lookup as n. The division code must be 0 to 9 to stay one
                     ' character; a two-digit or negative value widens the head.
-                    OutRecord &= Val(Refer2("保険者マスタ", "DIV", "HCD=" & reader("tb1_HCD"))).ToString("0")
+                    OutRecord &= Val(Refer2("保険者マスタ", "DIV", "HCD=" & reader("tb1_HCD") & " and TCD=" & reader("tb1_TCD"))).ToString("0")
                     ' The head is 16 characters: year 2, prefecture 2, insurer 3, record number 2,
                     ' date 6 and division 1. These 84 spaces put the first amount at column 101. A
                     ' head value that formats wider than its width shifts every later column and

@@ -280,9 +280,9 @@ Partial Public Class FPDCLASSjH30
                     ' Stamps today's date rather than the fiscal year, so running on another day
                     ' changes this field. yyMMdd always gives six characters.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd") '作成年月日（和暦年月日６桁）
-                    ' The lookup is keyed on HCD alone. Val turns non-numeric text into 0, and "0"
+                    ' The lookup is keyed on HCD and TCD. Val turns non-numeric text into 0, and "0"
                     ' gives at least one digit with no padding.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dsFPDdata("tb1_HCD"))).ToString("0") '番号利用情報（１０桁）　（マイナンバー以外）
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dsFPDdata("tb1_HCD") & " and TCD=" & dsFPDdata("tb1_TCD"))).ToString("0") '番号利用情報（１０桁）　（マイナンバー以外）
                     JISYFDW(6, OUTCNT) = Space(84)    'ダミー領域
 
                     ' Each amount field is one sign character, "0" for zero or positive and "-"

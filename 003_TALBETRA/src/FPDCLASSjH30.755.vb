@@ -86,7 +86,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(3, OUTCNT) = "02"
                     ' This is the creation date, not the record's date.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & DR("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & DR("tb1_HCD") & " and TCD=" & DR("tb1_TCD"))).ToString("0")
 
                     ' Filler of 84 blanks.
                     JISYFDW(6, OUTCNT) = Space(84)

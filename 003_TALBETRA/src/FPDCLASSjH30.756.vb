@@ -97,7 +97,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                                                                                      '4 和暦コード2年1月25日
                     ' The "0" format does not limit the width, so a two-digit type would take two
                     ' characters.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & adoR1("tb1_HCD"))).ToString("0")                                         '5 保険者種別番号
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & adoR1("tb1_HCD") & " and TCD=" & adoR1("tb1_TCD"))).ToString("0")                                         '5 保険者種別番号
 
                     ' The name field is left blank at its fixed width of 84 characters.
                     JISYFDW(6, OUTCNT) = Space(84)                                                                                                          '6 保険者名

@@ -82,7 +82,7 @@ Partial Public Class FPDCLASSjH30
                     ' The creation date is taken at run time, so the same data run on another day
                     ' gives a different field 4.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbSELECT("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbSELECT("tb1_HCD") & " and TCD=" & dbSELECT("tb1_TCD"))).ToString("0")
                     ' Field 6 is an 84-space filler; fields 7 to 76 are left as Nothing.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
                     ' Each amount becomes a sign character plus 12 zero-padded digits, e.g. 1234

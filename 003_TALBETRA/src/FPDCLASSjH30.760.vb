@@ -106,7 +106,7 @@ Partial Public Class FPDCLASSjH30
                     ' This is the creation date, taken from today, not from NENDO.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     ' Val turns a non-numeric DIV into 0.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & Jdr("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & Jdr("tb1_HCD") & " and TCD=" & Jdr("tb1_TCD"))).ToString("0")
                     ' The writer adds its own 84 spaces and does not read this field.
                     JISYFDW(6, OUTCNT) = (New String(" ", 84))
 

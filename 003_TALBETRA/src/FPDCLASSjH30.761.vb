@@ -195,7 +195,7 @@ Partial Public Class FPDCLASSjH30
                     Dim todouhuken_bangou As String = Val(dbReader("tb1_TCD")).ToString("00")
                     ' The old insurer code from 保険者マスタ replaces HCD in the key when present; a
                     ' stored '0' counts as none, and HCD is used.
-                    Dim hokenjya_bangou As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & dbReader("tb1_HCD"))
+                    Dim hokenjya_bangou As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & dbReader("tb1_HCD") & " and TCD=" & dbReader("tb1_TCD"))
                     If hokenjya_bangou = "0" Then hokenjya_bangou = ""
                     Dim hokenjya_bangou2 As String = If(hokenjya_bangou = "", dbReader("tb1_HCD"), hokenjya_bangou)
                     ' Padded to three digits, so 7 gives '007'. A code above 999 prints more
@@ -206,7 +206,7 @@ Partial Public Class FPDCLASSjH30
                     Dim sakuseibi As String = mmyWRK.ToString("yyMMdd")
                     ' With format '0' DIV fills one character for 0 to 9; a value of 10 or more
                     ' widens the key block.
-                    Dim siharaibi As String = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader("tb1_HCD"))).ToString("0")
+                    Dim siharaibi As String = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader("tb1_HCD") & " and TCD=" & dbReader("tb1_TCD"))).ToString("0")
 
                     ' The rate for this year under 区分コード 13 is scaled by 100,000,000 so that eight
                     ' decimal places become whole digits: a rate of 0.0123 gives 1,230,000. Digits
@@ -225,7 +225,7 @@ Partial Public Class FPDCLASSjH30
                     ' Record type: each row always produces 01, 02 and 03, in that order.
                     strWORK &= "01"
                     strWORK &= Date.Today.ToString("yyMMdd")
-                    strWORK &= Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader("tb1_HCD"))).ToString("0")
+                    strWORK &= Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader("tb1_HCD") & " and TCD=" & dbReader("tb1_TCD"))).ToString("0")
                     ' The key block is 16 characters (year 2, prefecture 2, insurer 3, record type
                     ' 2, date 6, DIV 1); these 84 spaces bring it to 100 in all three records.
                     strWORK &= Space(84)

@@ -276,10 +276,10 @@ Partial Public Class FPDCLASSjH30
                     ' This is the run day, not a value from the data. The same data run on another
                     ' day gives a different record.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    ' 保険者マスタ is looked up by HCD alone, while the EXISTS filter above matched HCD
+                    ' 保険者マスタ is looked up by HCD and TCD, as the EXISTS filter above matched HCD
                     ' and TCD. The "0" format rounds to a whole number and writes it in full, so
                     ' 10 or more takes more than one character.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & myReader("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & myReader("tb1_HCD") & " and TCD=" & myReader("tb1_TCD"))).ToString("0")
 
                     ' A fixed filler of 84 spaces.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)

@@ -68,7 +68,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(2, OUTCNT) = Val(dr.Item("tb1_HCD")).ToString("000")                '統合没の個別支部番号（保険者番号）
                     JISYFDW(3, OUTCNT) = "02"                                                   'レコード識別
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                          '電算処理日付
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr.Item("tb1_HCD"))).ToString("0")     '保険者（兼務）番号
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr.Item("tb1_HCD") & " and TCD=" & dr.Item("tb1_TCD"))).ToString("0")     '保険者（兼務）番号
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
                         ' Each amount is a sign character plus 12 digits, so 1234 becomes
                         ' "0000000001234" and -1234 becomes "-000000001234". A value over 12

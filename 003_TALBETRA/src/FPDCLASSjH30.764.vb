@@ -77,7 +77,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(3, OUTCNT) = "04"                                                               ' 4  票番号
                     ' The creation date is the day of the run, not a value from the data.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                                      ' 5  作成日
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & SQLj2("tb1_HCD"))).ToString("0")    ' 6  保険者区分
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & SQLj2("tb1_HCD") & " and TCD=" & SQLj2("tb1_TCD"))).ToString("0")    ' 6  保険者区分
                     ' Item 7 is 84 blanks.
                     JISYFDW(6, OUTCNT) = Space(84)                                                          '  空白
                     ' Each amount is 13 characters: a sign character ("0" if zero or more, "-" if

@@ -258,7 +258,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                                ''--- 抽出年月日
                     ' Val turns a non-numeric lookup result into 0, so the insurer class field is
                     ' always one character, "0" when nothing usable comes back.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & Rs("tb1_HCD"))).ToString("0")     ''--- 保険者区分(西暦区分)
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & Rs("tb1_HCD") & " and TCD=" & Rs("tb1_TCD"))).ToString("0")     ''--- 保険者区分(西暦区分)
                     ' The reserve field is 84 spaces.
                     JISYFDW(6, OUTCNT) = Space(84)                                                    ''--- 予備
                     ' The label is padded with spaces to 10 by LenB's measure. A value already 10

@@ -77,7 +77,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(3, OUTCNT) = "06"                                       'レコード番号
                     JISYFDW(4, OUTCNT) = Date.Today().ToString("yyMMdd")            '作成年月日
                     ' Val gives 0 when the lookup result is not numeric, so the field is "0".
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rsSS("tb1_HCD"))).ToString("0")     '住所地特例区分リサーチ
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rsSS("tb1_HCD") & " and TCD=" & rsSS("tb1_TCD"))).ToString("0")     '住所地特例区分リサーチ
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)                        'フィラー
                     ' A sign character followed by a 12-digit absolute value, 13 characters in
                     ' all. For example, 1234 becomes "0000000001234" and -1234 becomes

@@ -294,7 +294,7 @@ Partial Public Class FPDCLASSjH30
                     ' another day.
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd") 'レコード識別情報 06:処理年月日
 
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD"))).ToString("0") 'レコード識別情報 07:データ区分
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD") & " and TCD=" & dr("tb1_TCD"))).ToString("0") 'レコード識別情報 07:データ区分
 
                     JISYFDW(6, OUTCNT) = StrDup(84, " ") 'レコード識別情報 08:バッファー
 

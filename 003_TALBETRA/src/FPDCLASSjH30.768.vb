@@ -74,7 +74,7 @@ Partial Public Class FPDCLASSjH30
                     ' day.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     ' DIV is looked up once for each row.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & MyDr("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & MyDr("tb1_HCD") & " and TCD=" & MyDr("tb1_TCD"))).ToString("0")
                     '-------------------------- 20181221 
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
                     '-------------------------- 20181221 

@@ -211,7 +211,7 @@ Partial Public Class FPDCLASSjH30
 
                     Dim 都道府 As String = Val(readODBC("tb1_TCD")).ToString("00")
                     '保険者
-                    Dim hk As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & readODBC("tb1_HCD"))
+                    Dim hk As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & readODBC("tb1_HCD") & " and TCD=" & readODBC("tb1_TCD"))
                     ' An old insurer number of "0" is treated as absent.
                     If hk = "0" Then hk = ""
                     ' Without an old number the current HCD is written, so the insurer field holds
@@ -228,7 +228,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' ToString("0") gives a single character only while DIV is 0 to 9. A wider
                     ' value pushes the record past 1,024 characters.
-                    Dim ID区分 As String = Val(Refer2("保険者マスタ", "DIV", "HCD=" & readODBC("tb1_HCD"))).ToString("0")
+                    Dim ID区分 As String = Val(Refer2("保険者マスタ", "DIV", "HCD=" & readODBC("tb1_HCD") & " and TCD=" & readODBC("tb1_TCD"))).ToString("0")
 
 
                     ' This is the rate for this row's fiscal year with category code 13, scaled by
@@ -252,7 +252,7 @@ Partial Public Class FPDCLASSjH30
                     OUTPUT += Val(保険者).ToString("000")
                     OUTPUT += "01"
                     OUTPUT += System.DateTime.Today.ToString("yyMMdd")
-                    OUTPUT += Val(Refer2("保険者マスタ", "DIV", "HCD=" & readODBC("tb1_HCD"))).ToString("0")
+                    OUTPUT += Val(Refer2("保険者マスタ", "DIV", "HCD=" & readODBC("tb1_HCD") & " and TCD=" & readODBC("tb1_TCD"))).ToString("0")
                     ' Columns 17 to 100 are blank in every record. The first data field therefore
                     ' starts at column 101, and each later field starts 13 columns further on, so
                     ' the third field starts at column 127.

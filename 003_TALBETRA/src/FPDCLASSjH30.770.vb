@@ -374,9 +374,9 @@ Partial Public Class FPDCLASSjH30
                     ' This is the server's current date, not NENDO, so running again on another
                     ' day changes this field.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd") '集計日付 'YYMMDD
-                    ' The insurer class lookup is keyed by HCD alone, without the TCD condition
+                    ' The insurer class lookup is keyed by HCD and TCD, as the condition
                     ' used in the main query.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & tebsuRrs1("tb1_HCD"))).ToString("0") '保険者区分
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & tebsuRrs1("tb1_HCD") & " and TCD=" & tebsuRrs1("tb1_TCD"))).ToString("0") '保険者区分
 
                     ' Slot 6 is filler of 84 spaces. This method does not set slots 7 to 46, 54 to
                     ' 76 or 141 to 200, so they stay Nothing in every row.

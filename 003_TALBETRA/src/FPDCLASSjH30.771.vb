@@ -73,7 +73,7 @@ Partial Public Class FPDCLASSjH30
                     '作成日付
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     'データ提出履歴番号
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & myReader("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & myReader("tb1_HCD") & " and TCD=" & myReader("tb1_TCD"))).ToString("0")
                     'ブランク
                     JISYFDW(6, OUTCNT) = Space(84)
                     '01.対象者(被保険者（組合員）数：月末)

@@ -225,8 +225,8 @@ Partial Public Class FPDCLASSjH30
                     ' This stamps the run date, so the same data exported on another day produces
                     ' a different record.
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")
-                    ' The insurer's DIV is looked up by HCD alone and written as a single digit.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & RD("tb1_HCD"))).ToString("0")
+                    ' The insurer's DIV is looked up by HCD and TCD and written as a single digit.
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & RD("tb1_HCD") & " and TCD=" & RD("tb1_TCD"))).ToString("0")
                     ' Filler of 84 spaces.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
                     ' The label is padded with spaces until LenB reaches 10. A label already at or

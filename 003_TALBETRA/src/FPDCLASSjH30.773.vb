@@ -69,7 +69,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(3, OUTCNT) = "04"                                                                ' レコード種別  2501   name="04(固定値)" 
                     ' This is the run date, not a value taken from the row.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                                       ' ファイル作成日付  2502   name="ファイル作成日付"  yyMMdd 
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & OdbReader.Item("tb1_HCD"))).ToString("0")                    ' 実施主体区分 2504   name="実施主体区分" 
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & OdbReader.Item("tb1_HCD") & " and TCD=" & OdbReader.Item("tb1_TCD"))).ToString("0")                    ' 実施主体区分 2504   name="実施主体区分" 
                     ' Fields 7-76 are left unset in this record type.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)                                                ' 予備 2505   name="予備" type="char" inisu="84" 
 

@@ -294,7 +294,7 @@ Partial Public Class FPDCLASSjH30
                     'データ作成年月日（yymmdd）
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     '作成区分
-                    JISYFDW(5, OUTCNT) = (Val(Refer2("保険者マスタ", "DIV", "HCD=" & READ_DR!tb1_HCD))).ToString("0")
+                    JISYFDW(5, OUTCNT) = (Val(Refer2("保険者マスタ", "DIV", "HCD=" & READ_DR!tb1_HCD & " and TCD=" & READ_DR!tb1_TCD))).ToString("0")
                     '８４バイト　予備
                     JISYFDW(6, OUTCNT) = New String(CChar(" "), 84)
 

@@ -73,7 +73,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd") '作成年月日
 
                     '2019/04/01 新しくなった保険者マスタの「DIV」を使って帳票の種類を表示する
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rsB("tb1_HCD"))).ToString("0") '帳票種別
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rsB("tb1_HCD") & " and TCD=" & rsB("tb1_TCD"))).ToString("0") '帳票種別
                     '2019/04/01 End
 
                     JISYFDW(6, OUTCNT) = Space(84) 'フィラー

@@ -344,7 +344,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")  '報告日
                     ' Val returns 0 for text with no leading digits, which gives "0". The value is
                     ' not padded, so a two-digit DIV would make this field two characters long.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & SR("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & SR("tb1_HCD") & " and TCD=" & SR("tb1_TCD"))).ToString("0")
                     ' This field is filler of 84 spaces.
                     JISYFDW(6, OUTCNT) = Space(84)
                     ' J0001 is padded on the right up to 10 as measured by LenB; a value with LenB

@@ -95,7 +95,7 @@ Partial Public Class FPDCLASSjH30
                     ' on another day changes every record.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")    '4:レセプト振替年月日(システム年月日) 
                     ' Text that does not start with a number gives 0 through Val.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & myReader("tb1_HCD"))).ToString("0") '5:市町村区分(保険者マスタ「DIV」項目) 
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & myReader("tb1_HCD") & " and TCD=" & myReader("tb1_TCD"))).ToString("0") '5:市町村区分(保険者マスタ「DIV」項目) 
                     JISYFDW(6, OUTCNT) = Space(84)    '84バイトクリア 
                     ' Each amount becomes 13 characters: "0" for zero or more, or "-" for a
                     ' negative amount, then 12 zero-padded digits of the absolute value. For

@@ -128,7 +128,7 @@ Partial Public Class FPDCLASSjH30
                     Dim jis As String
                     ' When the insurer has an OLDHCD in the master, that code is printed in place
                     ' of the current HCD. A value of "0" counts as no old code.
-                    jis = Refer("保険者マスタ", "OLDHCD", "HCD=" & rhd("tb1_HCD"))
+                    jis = Refer("保険者マスタ", "OLDHCD", "HCD=" & rhd("tb1_HCD") & " and TCD=" & rhd("tb1_TCD"))
                     If jis = "0" Then
                         jis = ""
                     End If
@@ -149,7 +149,7 @@ Partial Public Class FPDCLASSjH30
                     ' produces different output.
                     DetailData += Date.Today.ToString("yyMMdd")
                     ' The DIV from the insurer master is written as a single digit.
-                    DetailData += Val(Refer2("保険者マスタ", "DIV", "HCD=" & rhd("tb1_HCD"))).ToString("0")
+                    DetailData += Val(Refer2("保険者マスタ", "DIV", "HCD=" & rhd("tb1_HCD") & " and TCD=" & rhd("tb1_TCD"))).ToString("0")
                     ' These 84 spaces bring the header to 100 characters. The 16 characters before
                     ' them are year 2, prefecture 2, insurer 3, "01" 2, date 6 and DIV 1.
                     DetailData += New String(" ", 84)

@@ -105,7 +105,7 @@ Partial Public Class FPDCLASSjH30
                     Dim w年度 As Date = dbReader("tb1_NENDO")
 
                     Dim 旧保険者コード As String '20180419144924 @
-                    旧保険者コード = Refer("保険者マスタ", "OLDHCD", "HCD=" & dbReader("tb1_HCD")) '20180419144924 @
+                    旧保険者コード = Refer("保険者マスタ", "OLDHCD", "HCD=" & dbReader("tb1_HCD") & " and TCD=" & dbReader("tb1_TCD")) '20180419144924 @
                     If 旧保険者コード = "0" Then 旧保険者コード = "" '20180419144924 @
 
                     Dim wﾎｹﾝｼｬ As String '20180419144924 @
@@ -117,7 +117,7 @@ Partial Public Class FPDCLASSjH30
                     wrstr &= Val(wﾎｹﾝｼｬ).ToString("000")
                     wrstr &= "01"
                     wrstr &= DateTime.Today.ToString("yyMMdd")
-                    wrstr &= Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader("tb1_HCD"))).ToString("0")
+                    wrstr &= Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader("tb1_HCD") & " and TCD=" & dbReader("tb1_TCD"))).ToString("0")
 
                     wrstr &= New String(" ", 84)
 

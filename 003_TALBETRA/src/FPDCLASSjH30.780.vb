@@ -81,7 +81,7 @@ Partial Public Class FPDCLASSjH30
                     Dim wk旧保険者区分 As String
                     ' When the insurer has an old code in OLDHCD, that code is written instead of
                     ' HCD. A result of "0" counts as no old code.
-                    wk旧保険者区分 = Refer("保険者マスタ", "OLDHCD", "HCD=" & dbReader("tb1_HCD"))
+                    wk旧保険者区分 = Refer("保険者マスタ", "OLDHCD", "HCD=" & dbReader("tb1_HCD") & " and TCD=" & dbReader("tb1_TCD"))
                     If wk旧保険者区分 = "0" Then wk旧保険者区分 = ""
                     Dim wk新保険者区分 As String
                     wk新保険者区分 = If(wk旧保険者区分 <> "", wk旧保険者区分, dbReader("tb1_HCD"))
@@ -100,7 +100,7 @@ Partial Public Class FPDCLASSjH30
                     outl += Date.Today.ToString("yyMMdd")                                                       '調査年月日	9(6)	8010 ～ 8015	日付を表す数字（⻄暦 2 桁）
                     ' A one-digit format. A DIV of 10 or more would widen the record, and a
                     ' non-numeric DIV gives "0".
-                    outl += Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader("tb1_HCD"))).ToString("0")    '保険区分	9(1)	8016		1:都道府県単位
+                    outl += Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader("tb1_HCD") & " and TCD=" & dbReader("tb1_TCD"))).ToString("0")    '保険区分	9(1)	8016		1:都道府県単位
                     ' Pads positions 8017 to 8100 ahead of the figures.
                     outl += Space(84)
 

@@ -94,7 +94,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' The old insurer number goes into the file when one exists. A result of "0"
                     ' or empty falls back to the current HCD.
-                    HCD = Refer("保険者マスタ", "OLDHCD", "HCD=" & cmd.Item("tb1_HCD"))
+                    HCD = Refer("保険者マスタ", "OLDHCD", "HCD=" & cmd.Item("tb1_HCD") & " and TCD=" & cmd.Item("tb1_TCD"))
                     If HCD = "0" Then
                         HCD = ""
                     End If
@@ -117,7 +117,7 @@ Partial Public Class FPDCLASSjH30
                     ' gives different lines.
                     OutString &= Date.Today.ToString("yyMMdd")      '処理日付yymmdd
                     ' DIV is written as one digit, and an empty value becomes 0.
-                    OutString &= Val(Refer2("保険者マスタ", "DIV", "HCD=" & cmd.Item("tb1_HCD"))).ToString("0")
+                    OutString &= Val(Refer2("保険者マスタ", "DIV", "HCD=" & cmd.Item("tb1_HCD") & " and TCD=" & cmd.Item("tb1_TCD"))).ToString("0")
                     ' The 84 spaces bring the header to 100 characters.
                     OutString &= New String(" "c, 84)
 

@@ -109,7 +109,7 @@ Partial Public Class FPDCLASSjH30
                     Dim nendoDate As Date = CDate(DJOY09005_rs.Item("tb1_NENDO"))
                     ' A master OLDHCD, when present, replaces the row's HCD in the output. A
                     ' result of "0" counts as no old code, the same as empty.
-                    Dim findstring As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & DJOY09005_rs.Item("tb1_HCD"))
+                    Dim findstring As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & DJOY09005_rs.Item("tb1_HCD") & " and TCD=" & DJOY09005_rs.Item("tb1_TCD"))
                     If findstring = "0" Then findstring = ""
                     Dim yHCD As String = If(findstring <> "", findstring, DJOY09005_rs.Item("tb1_HCD"))
                     STR = ""
@@ -125,7 +125,7 @@ Partial Public Class FPDCLASSjH30
                     STR = STR & Date.Today.ToString("yyMMdd") '処理年月日
 
                     ' A single digit. An empty lookup result becomes 0.
-                    STR = STR & Val(Refer2("保険者マスタ", "DIV", "HCD=" & DJOY09005_rs.Item("tb1_HCD"))).ToString("0") '結果の種類
+                    STR = STR & Val(Refer2("保険者マスタ", "DIV", "HCD=" & DJOY09005_rs.Item("tb1_HCD") & " and TCD=" & DJOY09005_rs.Item("tb1_TCD"))).ToString("0") '結果の種類
                     STR = STR & Space(84)
 
                     ' Each figure takes 13 characters: a sign character ("0" for zero or more, "-"

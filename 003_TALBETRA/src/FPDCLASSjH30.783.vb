@@ -136,7 +136,7 @@ Partial Public Class FPDCLASSjH30
 
 					' An OLDHCD of "0" counts as no old code, and the record then carries the
 					' row's current HCD.
-					HCD = Refer("保険者マスタ", "OLDHCD", "HCD=" & T1Reader("tb1_HCD"))
+					HCD = Refer("保険者マスタ", "OLDHCD", "HCD=" & T1Reader("tb1_HCD") & " and TCD=" & T1Reader("tb1_TCD"))
 					If HCD = "0" Then
 						HCD = ""
 					End If
@@ -161,7 +161,7 @@ Partial Public Class FPDCLASSjH30
 					' This is today's date, so the same data written on another day gives a
 					' different record.
 					OUTLINE08kome = OUTLINE08kome & Date.Today.ToString("yyMMdd")
-					OUTLINE08kome = OUTLINE08kome & Val(Refer2("保険者マスタ", "DIV", "HCD=" & T1Reader("tb1_HCD"))).ToString("0")
+					OUTLINE08kome = OUTLINE08kome & Val(Refer2("保険者マスタ", "DIV", "HCD=" & T1Reader("tb1_HCD") & " and TCD=" & T1Reader("tb1_TCD"))).ToString("0")
 
 					OUTLINE08kome = OUTLINE08kome & Space(84)
 

@@ -106,7 +106,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' A lookup result of "0" counts as none. Any other non-empty result replaces
                     ' the row's HCD in the record.
-                    TCD = Refer("保険者マスタ", "OLDHCD", "HCD=" & dataReader("tb1_HCD"))
+                    TCD = Refer("保険者マスタ", "OLDHCD", "HCD=" & dataReader("tb1_HCD") & " and TCD=" & dataReader("tb1_TCD"))
                     If TCD = "0" Then
                         TCD = ""
                     End If
@@ -124,7 +124,7 @@ Partial Public Class FPDCLASSjH30
                     OutputData = OutputData & "01"
                     ' Every record from one run carries the same creation date.
                     OutputData = OutputData & Date.Today.ToString("yyMMdd")                             ' 作成年月日
-                    OutputData = OutputData & Val(Refer2("保険者マスタ", "DIV", "HCD=" & dataReader("tb1_HCD"))).ToString("0")               ' 団体区分
+                    OutputData = OutputData & Val(Refer2("保険者マスタ", "DIV", "HCD=" & dataReader("tb1_HCD") & " and TCD=" & dataReader("tb1_TCD"))).ToString("0")               ' 団体区分
                     OutputData = OutputData & New String(" ", 84)
 
                     ' Each value field is 13 characters: "0" or "-", then the absolute value in 12

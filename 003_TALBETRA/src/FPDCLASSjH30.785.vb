@@ -86,7 +86,7 @@ Partial Public Class FPDCLASSjH30
                     Dim SEIREKINEN As Date = dr("tb1_NENDO")
 
                     ' A nonzero OLDHCD replaces HCD in the output, and "0" means no old code.
-                    Dim ocd As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & dr("tb1_HCD"))
+                    Dim ocd As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & dr("tb1_HCD") & " and TCD=" & dr("tb1_TCD"))
                     If ocd = "0" Then ocd = ""
 
                     Dim hcds As String = If(ocd <> "", ocd, dr("tb1_HCD"))
@@ -102,7 +102,7 @@ Partial Public Class FPDCLASSjH30
                     strOUT = strOUT & Date.Today.ToString("yyMMdd")
 
                     ' Val of an empty result yields "0".
-                    strOUT = strOUT & Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD"))).ToString("0")
+                    strOUT = strOUT & Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD") & " and TCD=" & dr("tb1_TCD"))).ToString("0")
 
                     strOUT = strOUT & New String(" "c, 84)
 

@@ -112,7 +112,7 @@ Partial Public Class FPDCLASSjH30
                     Dim wKLJICD As String
                     ' An OLDHCD of "0" means no old code is registered, so it is treated as empty
                     ' and the current HCD is used instead.
-                    wKLJICD = Refer("保険者マスタ", "OLDHCD", "HCD=" & reader("tb1_HCD"))
+                    wKLJICD = Refer("保険者マスタ", "OLDHCD", "HCD=" & reader("tb1_HCD") & " and TCD=" & reader("tb1_TCD"))
                     If wKLJICD = "0" Then
                         wKLJICD = ""
                     End If
@@ -132,7 +132,7 @@ Partial Public Class FPDCLASSjH30
                     ' different files.
                     wKLJISrec += DateTime.Today.ToString("yyMMdd")
                     ' The insurer's DIV is written as at least one digit.
-                    wKLJISrec += Val(Refer2("保険者マスタ", "DIV", "HCD=" & reader("tb1_HCD"))).ToString("0")
+                    wKLJISrec += Val(Refer2("保険者マスタ", "DIV", "HCD=" & reader("tb1_HCD") & " and TCD=" & reader("tb1_TCD"))).ToString("0")
                     ' The 84 spaces pad the header to 100 columns: yy 2, prefecture 2, insurer 3,
                     ' "01" 2, yyMMdd 6, DIV 1, which is 16 + 84. Each of the 30 fields that follow
                     ' is 13 characters: "0" for zero or positive, "-" for negative, then 12 digits

@@ -78,7 +78,7 @@ Partial Public Class FPDCLASSjH30
 
                 Do Until RS1.Read = False
                     Dim nendo_ As Date = RS1("tb1_NENDO")
-                    Dim ﾎｹﾝｼｬﾊﾞﾝｺﾞｳ As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & RS1("tb1_HCD"))
+                    Dim ﾎｹﾝｼｬﾊﾞﾝｺﾞｳ As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & RS1("tb1_HCD") & " and TCD=" & RS1("tb1_TCD"))
                     If ﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = "0" Then ﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = ""
                     Dim ﾎｹﾝｼｬﾊﾞﾝｺﾞｳA As String = If(ﾎｹﾝｼｬﾊﾞﾝｺﾞｳ <> "", ﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, RS1("tb1_HCD"))
 
@@ -91,7 +91,7 @@ Partial Public Class FPDCLASSjH30
                     strin &= Val(ﾎｹﾝｼｬﾊﾞﾝｺﾞｳA).ToString("000")                                                                         ' 保険者番号
                     strin &= "01"
                     strin &= Date.Today().ToString("yyMMdd")                                                                       'データの出力日
-                    strin &= Val(Refer2("保険者マスタ", "DIV", "HCD=" & RS1("tb1_HCD"))).ToString("0")                           '形式区分
+                    strin &= Val(Refer2("保険者マスタ", "DIV", "HCD=" & RS1("tb1_HCD") & " and TCD=" & RS1("tb1_TCD"))).ToString("0")                           '形式区分
                     strin &= Space(84)                                                                                              'スペース
 
                     strin &= If(RS1("tb1_J0211") >= 0, "0" & Math.Abs(Decimal.Parse(RS1("tb1_J0211"))).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(RS1("tb1_J0211"))).ToString("000000000000"))

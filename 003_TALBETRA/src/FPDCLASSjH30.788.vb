@@ -97,7 +97,7 @@ Partial Public Class FPDCLASSjH30
                     tmp_NENDO = readRecs2.Item("tb1_NENDO")
 
                     Dim xxxHCD As String
-                    xxxHCD = Refer("保険者マスタ", "OLDHCD", "HCD=" & readRecs2.Item("tb1_HCD"))
+                    xxxHCD = Refer("保険者マスタ", "OLDHCD", "HCD=" & readRecs2.Item("tb1_HCD") & " and TCD=" & readRecs2.Item("tb1_TCD"))
                     If xxxHCD = "0" Then
                         xxxHCD = ""
                     End If
@@ -123,7 +123,7 @@ Partial Public Class FPDCLASSjH30
                     '５：国民健康保険
                     '６：総括
 
-                    buf &= Val(Refer2("保険者マスタ", "DIV", "HCD=" & readRecs2.Item("tb1_HCD"))).ToString("0")
+                    buf &= Val(Refer2("保険者マスタ", "DIV", "HCD=" & readRecs2.Item("tb1_HCD") & " and TCD=" & readRecs2.Item("tb1_TCD"))).ToString("0")
                     buf &= New String(" "c, 84)
 
                     If readRecs2.Item("tb1_J0011") >= 0 Then

@@ -94,7 +94,7 @@ Partial Public Class FPDCLASSjH30
                     Dim w年度 As Date = objrs("tb1_NENDO")
                     ' When the insurer master holds an OLDHCD other than "0" for this HCD, that
                     ' code is written in place of HCD. An empty result or "0" keeps HCD.
-                    Dim sha As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & objrs("tb1_HCD"))
+                    Dim sha As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & objrs("tb1_HCD") & " and TCD=" & objrs("tb1_TCD"))
                     If sha = "0" Then sha = ""
                     Dim rhcd As String = If(sha = "", objrs("tb1_HCD"), sha)
 
@@ -107,7 +107,7 @@ Partial Public Class FPDCLASSjH30
                     ' The creation date is today's date, so a rerun on another day changes every
                     ' record.
                     datOUTBUF += Date.Today.ToString("yyMMdd")
-                    datOUTBUF += Val(Refer2("保険者マスタ", "DIV", "HCD=" & objrs("tb1_HCD"))).ToString("0")
+                    datOUTBUF += Val(Refer2("保険者マスタ", "DIV", "HCD=" & objrs("tb1_HCD") & " and TCD=" & objrs("tb1_TCD"))).ToString("0")
                     datOUTBUF += Space(84) '予備
                     ' Each amount takes 13 characters: "0" for zero or positive, "-" for negative,
                     ' then the absolute value in 12 digits, e.g. -1234 gives "-000000001234".

@@ -254,7 +254,7 @@ Partial Public Class FPDCLASSjH30
                     ' When the master holds an old insurer code for this HCD, the line key uses
                     ' it. A value of "0" counts as no old code, so the current HCD is used
                     ' instead.
-                    Dim WHCD As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & tMyDataReader2("tb1_HCD"))
+                    Dim WHCD As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & tMyDataReader2("tb1_HCD") & " and TCD=" & tMyDataReader2("tb1_TCD"))
                     If WHCD = "0" Then WHCD = ""
                     Dim cHCD2 As String = If(WHCD <> "", WHCD, tMyDataReader2("tb1_HCD"))
 
@@ -471,7 +471,7 @@ Partial Public Class FPDCLASSjH30
                     Dim dNENDO As Date = CDate(tMyDataReader2("tb1_NENDO"))
                     Dim cNENDO As String = DateTime.Parse(tMyDataReader2("tb1_NENDO")).ToString("yyyy")
                     Dim cTCD As String = Val(tMyDataReader2("tb1_TCD")).ToString("00")
-                    Dim WHCD As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & tMyDataReader2("tb1_HCD"))
+                    Dim WHCD As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & tMyDataReader2("tb1_HCD") & " and TCD=" & tMyDataReader2("tb1_TCD"))
                     If WHCD = "0" Then WHCD = ""
                     Dim cHCD2 As String = If(WHCD <> "", WHCD, tMyDataReader2("tb1_HCD"))
 

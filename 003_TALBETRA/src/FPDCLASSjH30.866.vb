@@ -163,7 +163,7 @@ Partial Public Class FPDCLASSjH30
                     Dim tb1_HCD As String
                     ' The insurer master is asked for a former code. A result of "0" counts as
                     ' none, and the current HCD from the row is printed instead.
-                    tb1_HCD = Refer("保険者マスタ", "OLDHCD", "HCD=" & jHART("tb1_HCD"))
+                    tb1_HCD = Refer("保険者マスタ", "OLDHCD", "HCD=" & jHART("tb1_HCD") & " and TCD=" & jHART("tb1_TCD"))
                     If tb1_HCD = "0" Then tb1_HCD = ""
                     Dim PHCD As String = If(tb1_HCD <> "", tb1_HCD, jHART("tb1_HCD"))
 
@@ -333,7 +333,7 @@ Partial Public Class FPDCLASSjH30
                     Dim tb1_TCD As String
                     tb1_TCD = Val(jHART("tb1_TCD")).ToString("00")
                     Dim tb1_HCD As String
-                    tb1_HCD = Refer("保険者マスタ", "OLDHCD", "HCD=" & jHART("tb1_HCD"))
+                    tb1_HCD = Refer("保険者マスタ", "OLDHCD", "HCD=" & jHART("tb1_HCD") & " and TCD=" & jHART("tb1_TCD"))
                     If tb1_HCD = "0" Then tb1_HCD = ""
                     Dim PHCD As String = If(tb1_HCD <> "", tb1_HCD, jHART("tb1_HCD"))
 

@@ -237,9 +237,9 @@ Partial Public Class FPDCLASSjH30
                     Dim NENDO As String = Date.Parse(sqlDr("tb1_NENDO")).ToString("yyyy")
                     Dim TCD As String = Val(sqlDr("tb1_TCD")).ToString("00")
 
-                    ' The old code is matched on HCD alone, whereas the name lookup below also
+                    ' The old code is matched on HCD and TCD, as the name lookup below also
                     ' matches on TCD.
-                    Dim WK_HCD As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & sqlDr("tb1_HCD"))
+                    Dim WK_HCD As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & sqlDr("tb1_HCD") & " and TCD=" & sqlDr("tb1_TCD"))
                     ' An old code of "0" counts as none, so the current HCD goes into the key.
                     If WK_HCD = "0" Then WK_HCD = ""
                     Dim OUT_HCD As String = If(WK_HCD <> "", WK_HCD, sqlDr("tb1_HCD"))

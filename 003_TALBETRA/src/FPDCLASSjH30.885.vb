@@ -260,9 +260,9 @@ Exit_P:
                     Dim wNEN As String = Date.Parse(CStr(cmd("tb1_NENDO"))).ToString("yyyy")
                     Dim wTCD As String = Val(cmd("tb1_TCD")).ToString("00")
                     Dim CHGHCD As String
-                    ' The former-code lookup filters on HCD alone, while the name lookup below
+                    ' The former-code lookup filters on HCD and TCD, as the name lookup below
                     ' also filters on TCD.
-                    CHGHCD = Refer("保険者マスタ", "OLDHCD", "HCD=" & cmd("tb1_HCD"))
+                    CHGHCD = Refer("保険者マスタ", "OLDHCD", "HCD=" & cmd("tb1_HCD") & " and TCD=" & cmd("tb1_TCD"))
                     ' An OLDHCD of "0" means there is no former code, so the current HCD is used.
                     If CHGHCD = "0" Then
                         CHGHCD = ""
@@ -482,8 +482,8 @@ Exit_P:
                     Dim wTCD As String = Val(cmd("tb1_TCD")).ToString("00")
                     Dim CHGHCD As String
                     ' As in JB81FD01, an OLDHCD of "0" falls back to the current HCD, and the
-                    ' lookup ignores TCD.
-                    CHGHCD = Refer("保険者マスタ", "OLDHCD", "HCD=" & cmd("tb1_HCD"))
+                    ' lookup is keyed by HCD and TCD.
+                    CHGHCD = Refer("保険者マスタ", "OLDHCD", "HCD=" & cmd("tb1_HCD") & " and TCD=" & cmd("tb1_TCD"))
                     If CHGHCD = "0" Then
                         CHGHCD = ""
                     End If

@@ -247,7 +247,7 @@ Partial Public Class FPDCLASSjH30
                     ' Both lookups use the current HCD. A result of "0" is treated the same as an
                     ' empty one, and in both cases the current HCD is printed in place of an old
                     ' number.
-                    WW_HCD22 = Refer("保険者マスタ", "OLDHCD", "HCD=" & dr("tb1_HCD"))
+                    WW_HCD22 = Refer("保険者マスタ", "OLDHCD", "HCD=" & dr("tb1_HCD") & " and TCD=" & dr("tb1_TCD"))
                     If WW_HCD22 = "0" Then
                         WW_HCD22 = ""
                     End If
@@ -266,7 +266,7 @@ Partial Public Class FPDCLASSjH30
                     WW_TODAY21 = Date.Today.ToString("yyMMdd")
                     ' Formatted with "0", so DIV must be a single digit to keep the header at 16
                     ' characters.
-                    WW_DIV = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD"))).ToString("0")
+                    WW_DIV = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD") & " and TCD=" & dr("tb1_TCD"))).ToString("0")
 
                     '1行目
                     WW_GYOU1 = ""
@@ -278,7 +278,7 @@ Partial Public Class FPDCLASSjH30
                     WW_GYOU1 += Val(WW_HCD).ToString("000")													'旧保険者番号
                     WW_GYOU1 += "01"																'レコード区分
                     WW_GYOU1 += Date.Today.ToString("yyMMdd")												'作成年月日
-                    WW_GYOU1 += Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD"))).ToString("0")	'地域：保険者区分
+                    WW_GYOU1 += Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD") & " and TCD=" & dr("tb1_TCD"))).ToString("0")	'地域：保険者区分
 
                     ' The header is 16 characters: year 2, prefecture 2, insurer 3, record kind 2,
                     ' date 6, DIV 1. The 84 spaces therefore start the first figure at position

@@ -224,7 +224,7 @@ Partial Public Class FPDCLASSjH30
                     strTCD = Val(r("tb1_TCD")).ToString("00")
 
                     '旧保険者番号　5-7
-                    strHCD2 = Refer("保険者マスタ", "OLDHCD", "HCD=" & r("tb1_HCD"))
+                    strHCD2 = Refer("保険者マスタ", "OLDHCD", "HCD=" & r("tb1_HCD") & " and TCD=" & r("tb1_TCD"))
                     ' An OLDHCD of "0" is treated the same as no old number.
                     If strHCD2 = "0" Then strHCD2 = ""
                     ' When an old insurer number is registered it replaces the current HCD in
@@ -239,7 +239,7 @@ Partial Public Class FPDCLASSjH30
                     strHENKO_date = DateTime.Today.ToString("yyMMdd")
 
                     '事業区分　9
-                    strCODE2 = Val(Refer2("保険者マスタ", "DIV", "HCD=" & r("tb1_HCD"))).ToString("0")
+                    strCODE2 = Val(Refer2("保険者マスタ", "DIV", "HCD=" & r("tb1_HCD") & " and TCD=" & r("tb1_TCD"))).ToString("0")
 
                     '決算レコード(RECID=01)
                     wdata = ""
@@ -259,7 +259,7 @@ Partial Public Class FPDCLASSjH30
                     '変更年月日 13-18
                     wdata = wdata & DateTime.Today.ToString("yyMMdd")
                     '事業区分　     19
-                    wdata = wdata & Val(Refer2("保険者マスタ", "DIV", "HCD=" & r("tb1_HCD"))).ToString("0")
+                    wdata = wdata & Val(Refer2("保険者マスタ", "DIV", "HCD=" & r("tb1_HCD") & " and TCD=" & r("tb1_TCD"))).ToString("0")
 
                     'スペース　             20-103
                     wdata = wdata & Space(84)

@@ -181,7 +181,7 @@ Partial Public Class FPDCLASSjH30
                     KEY_1 = Val(objcmd.Item("tb1_TCD")).ToString("00")
                     ' An insurer with an old code in the master is reported under that code, and
                     ' "0" counts as no old code. E.g. HCD 123 with OLDHCD 45 gives "045".
-                    KEY_99 = Refer("保険者マスタ", "OLDHCD", "HCD=" & objcmd.Item("tb1_HCD"))
+                    KEY_99 = Refer("保険者マスタ", "OLDHCD", "HCD=" & objcmd.Item("tb1_HCD") & " and TCD=" & objcmd.Item("tb1_TCD"))
                     If KEY_99 = "0" Then KEY_99 = ""
                     KEY_98 = If(KEY_99 = "", objcmd.Item("tb1_HCD"), KEY_99)
                     ' Three digits only. A code above 999 would widen the field and shift every
@@ -192,7 +192,7 @@ Partial Public Class FPDCLASSjH30
                     KEY_3 = Date.Today.ToString("yyMMdd")
                     ' The summary division from the insurer master is written as one digit, e.g.
                     ' "01" gives "1".
-                    KEY_4 = Val(Refer2("保険者マスタ", "DIV", "HCD=" & objcmd.Item("tb1_HCD"))).ToString("0")
+                    KEY_4 = Val(Refer2("保険者マスタ", "DIV", "HCD=" & objcmd.Item("tb1_HCD") & " and TCD=" & objcmd.Item("tb1_TCD"))).ToString("0")
 
 
                     '会計年度ＨＤ
@@ -204,7 +204,7 @@ Partial Public Class FPDCLASSjH30
                     strOUT &= Val(KEY_98).ToString("000")             '保険者番号
                     strOUT &= "01"                                    'レコードシーケンス番号
                     strOUT &= Date.Today.ToString("yyMMdd")           '作成月日
-                    strOUT &= Val(Refer2("保険者マスタ", "DIV", "HCD=" & objcmd.Item("tb1_HCD"))).ToString("0") '集計区分
+                    strOUT &= Val(Refer2("保険者マスタ", "DIV", "HCD=" & objcmd.Item("tb1_HCD") & " and TCD=" & objcmd.Item("tb1_TCD"))).ToString("0") '集計区分
                     ' The key is 2+2+3+2+6+1 = 16 characters, and 84 spaces bring the record to
                     ' column 100.
                     strOUT &= New String(" "c, 84)                           '空白

@@ -208,9 +208,9 @@ Partial Public Class FPDCLASSjH30
                     '*** 道府県コード 
                     wTCD = Microsoft.VisualBasic.Val(rs("tb1_TCD")).ToString("00")
 
-                    ' The old insurer code is looked up by HCD alone, not by TCD. When it is
+                    ' The old insurer code is looked up by HCD and TCD. When it is
                     ' present it replaces the table's HCD in all four headers.
-                    wHCD = Refer("保険者マスタ", "OLDHCD", "HCD=" & rs("tb1_HCD"))
+                    wHCD = Refer("保険者マスタ", "OLDHCD", "HCD=" & rs("tb1_HCD") & " and TCD=" & rs("tb1_TCD"))
 
                     ' A lookup result of "0" counts as no old code, so the row's own HCD is used
                     ' instead.
@@ -233,10 +233,10 @@ Partial Public Class FPDCLASSjH30
                     ' The creation date is today's date and is shared by records 2 to 4 of this
                     ' row.
                     wSAKUSEI = DateTime.Today.ToString("yyMMdd")
-                    ' DIV is looked up by HCD alone and padded to one digit. Val of an empty or
+                    ' DIV is looked up by HCD and TCD and padded to one digit. Val of an empty or
                     ' non-numeric lookup gives 0, and a DIV of 10 or more would take two
                     ' characters and shift the record.
-                    wKUBUN = Microsoft.VisualBasic.Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD"))).ToString("0")
+                    wKUBUN = Microsoft.VisualBasic.Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD") & " and TCD=" & rs("tb1_TCD"))).ToString("0")
 
                     ' Each insurer row gives four records of 1024 characters plus CRLF. Each
                     ' record is a 16-character header (yy year, 2-digit TCD, 3-digit HCD, 2-digit
@@ -256,7 +256,7 @@ Partial Public Class FPDCLASSjH30
                     ' The record number: record k carries the columns whose names end in k.
                     str += "01"
                     str += DateTime.Today.ToString("yyMMdd")
-                    str += Microsoft.VisualBasic.Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD"))).ToString("0")
+                    str += Microsoft.VisualBasic.Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD") & " and TCD=" & rs("tb1_TCD"))).ToString("0")
                     'preserve space
                     str += New String(" "c, 84)
 

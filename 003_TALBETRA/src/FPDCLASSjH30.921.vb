@@ -153,7 +153,7 @@ Partial Public Class FPDCLASSjH30
                     Dim wTCD As String = Val(rs("tb1_TCD")).ToString("00")
                     ' An old insurer number replaces the current one in the output. A result of
                     ' "0" is treated as no old number, so the current HCD is used.
-                    Dim wRHCD As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & rs("tb1_HCD"))              '2020/02/07
+                    Dim wRHCD As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & rs("tb1_HCD") & " and TCD=" & rs("tb1_TCD"))              '2020/02/07
                     If (wRHCD = "0") Then
                         wRHCD = ""
                     End If '2020/02/07
@@ -168,7 +168,7 @@ Partial Public Class FPDCLASSjH30
                     ' Val turns the master's DIV into a number, and "0" formats it with no
                     ' padding. The layout gives it one character, so a value of 10 or more shifts
                     ' the record.
-                    Dim wDIV As String = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD"))).ToString("0")
+                    Dim wDIV As String = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD") & " and TCD=" & rs("tb1_TCD"))).ToString("0")
 
                     ''レコード区分 １レコード目
                     OutDATA = ""
@@ -183,7 +183,7 @@ Partial Public Class FPDCLASSjH30
                     OutDATA += Val(wHCD).ToString("000")                                                                            '保険者番号
                     OutDATA += "01"                                                                                                 'レコード区分
                     OutDATA += Date.Today.ToString("yyMMdd")                                                                        '作成年月日
-                    OutDATA += Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD"))).ToString("0")
+                    OutDATA += Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD") & " and TCD=" & rs("tb1_TCD"))).ToString("0")
                     OutDATA += Space(84)                                                                                            '予備項目（スペース：半角文字）
                     ' Each amount or count field is 13 characters: "0" for zero or positive, "-"
                     ' for negative, then the absolute value padded to 12 digits. For example, 5678

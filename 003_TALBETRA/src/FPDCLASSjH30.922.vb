@@ -111,7 +111,7 @@ Partial Public Class FPDCLASSjH30
                     Dim TCD As String = Val(readJY12!tb1_TCD).ToString("00")
                     ' A successor insurer is written under its OLDHCD when one exists; "0" counts
                     ' as none.
-                    Dim HCD As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & readJY12!tb1_HCD)
+                    Dim HCD As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & readJY12!tb1_HCD & " and TCD=" & readJY12!tb1_TCD)
                     If HCD = "0" Then
                         HCD = ""
                     End If
@@ -119,7 +119,7 @@ Partial Public Class FPDCLASSjH30
                     Dim wHCD As String = If(HCD <> "", HCD, readJY12!tb1_HCD)
                     Dim CHCD As String = Val(wHCD).ToString("000")
                     Dim nowdate As String = Date.Today.ToString("yyMMdd")
-                    Dim DIV As String = Val(Refer2("保険者マスタ", "DIV", "HCD=" & readJY12!tb1_HCD)).ToString("0")
+                    Dim DIV As String = Val(Refer2("保険者マスタ", "DIV", "HCD=" & readJY12!tb1_HCD & " and TCD=" & readJY12!tb1_TCD)).ToString("0")
 
                     WDATA = ""
                     ' Header starts here. The business year is written as two digits, e.g.
@@ -134,7 +134,7 @@ Partial Public Class FPDCLASSjH30
                     ' file.
                     WDATA = WDATA & Date.Today.ToString("yyMMdd")
                     ' One digit only while DIV is 0 to 9; a larger value lengthens the header.
-                    WDATA = WDATA & Val(Refer2("保険者マスタ", "DIV", "HCD=" & readJY12!tb1_HCD)).ToString("0")
+                    WDATA = WDATA & Val(Refer2("保険者マスタ", "DIV", "HCD=" & readJY12!tb1_HCD & " and TCD=" & readJY12!tb1_TCD)).ToString("0")
                     ' Pads the header to 100 characters: 2+2+3+2+6+1 = 16, plus 84.
                     WDATA = WDATA & New String(" ", 84) 'ダミー
 

@@ -266,7 +266,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(3, OUTCNT) = "03"
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
 
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & ODR1("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & ODR1("tb1_HCD") & " and TCD=" & ODR1("tb1_TCD"))).ToString("0")
                     JISYFDW(6, OUTCNT) = New String(Chr(&H20), 84)
 
                     JISYFDW(47, OUTCNT) = If(LenB(ODR1("tb1_J0001")) < 10, ODR1("tb1_J0001") & New String(Chr(&H20), 10 - LenB(ODR1("tb1_J0001"))), ODR1("tb1_J0001"))

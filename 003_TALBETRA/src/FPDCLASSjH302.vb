@@ -182,7 +182,7 @@ Partial Public Class FPDCLASSjH30
                         ' The creation date is taken from today's clock, so rerunning on another
                         ' day changes this field.
                         JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                      '作成年月日
-                        JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & cmdj("tb1_HCD"))).ToString("0")                 '広域連合の場合「6」        //保険者
+                        JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & cmdj("tb1_HCD") & " and TCD=" & cmdj("tb1_TCD"))).ToString("0")                 '広域連合の場合「6」        //保険者
                         JISYFDW(6, OUTCNT) = New String(" ", 84)                                '予備
                         ' Pads with spaces up to 10 by the LenB measure. A value already 10 or
                         ' longer passes through unchanged.

@@ -105,9 +105,9 @@ Partial Public Class FPDCLASSjH30
                     ' Today's date is written, so the same data exported on different days differs
                     ' in this field.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    ' DIV is looked up in 保険者マスタ by HCD alone, not by TCD. It is written as a
+                    ' DIV is looked up in 保険者マスタ by HCD and TCD. It is written as a
                     ' single digit.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & DJOY06011105dbread("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & DJOY06011105dbread("tb1_HCD") & " and TCD=" & DJOY06011105dbread("tb1_TCD"))).ToString("0")
                     ' Slot 6 holds 84 spaces. Slots 7 to 76 are not set by this method.
                     JISYFDW(6, OUTCNT) = New String(CChar(" "), 84)
                     ' Each amount becomes a 13-character field: "0" for zero or positive, "-" for

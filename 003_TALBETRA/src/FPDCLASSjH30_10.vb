@@ -151,9 +151,9 @@ Partial Public Class FPDCLASSjH30
                     ' The processing date is today's date, so rerunning the method on another day
                     ' changes this field even for the same data.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                                                  '処理情報項目-処理年月日
-                    ' The 区分 lookup filters 保険者マスタ by HCD alone, not by prefecture. Val turns a
+                    ' The 区分 lookup filters 保険者マスタ by HCD and TCD. Val turns a
                     ' non-numeric result into 0.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader("tb1_HCD"))).ToString("0")  '区分
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader("tb1_HCD") & " and TCD=" & dbReader("tb1_TCD"))).ToString("0")  '区分
                     ' Reserved filler of 84 spaces.
                     JISYFDW(6, OUTCNT) = Space(84)                                                                      '予備
 

@@ -151,7 +151,7 @@ Partial Public Class FPDCLASSjH30
                     Dim wDATE As Date = CDate(RS1("tb1_NENDO"))
                     ' A master OLDHCD of "0" or empty means there is no old code, so the current
                     ' HCD is used. Otherwise the old code is written in columns 5-7.
-                    Dim wOLDHCD As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & RS1("tb1_HCD"))
+                    Dim wOLDHCD As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & RS1("tb1_HCD") & " and TCD=" & RS1("tb1_TCD"))
                     If wOLDHCD = "0" Then wOLDHCD = ""
                     Dim wHCD As String = If(wOLDHCD <> "", wOLDHCD, RS1("tb1_HCD"))
 
@@ -167,7 +167,7 @@ Partial Public Class FPDCLASSjH30
                     ' The run date is part of every record, so two runs on different days produce
                     ' different files from the same data.
                     OutS = OutS & Date.Today.ToString("yyMMdd")       '10-15
-                    OutS = OutS & Val(Refer2("保険者マスタ", "DIV", "HCD=" & RS1("tb1_HCD"))).ToString("0")        '16
+                    OutS = OutS & Val(Refer2("保険者マスタ", "DIV", "HCD=" & RS1("tb1_HCD") & " and TCD=" & RS1("tb1_TCD"))).ToString("0")        '16
                     ' 16 header characters plus 84 spaces fill columns 1-100.
                     OutS = OutS & New String(" ", 84)        '17-100
                     ' Both dates are written as 000000 when NULL, so a missing date never shortens

@@ -449,7 +449,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(3, OUTCNT) = "11" '***入力項目番号区分    char 018-019
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd") '***作成日付              char 020-025
 
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & objcmdF("tb1_HCD"))).ToString("0") '***広域組合区分          char 026-026
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & objcmdF("tb1_HCD") & " and TCD=" & objcmdF("tb1_TCD"))).ToString("0") '***広域組合区分          char 026-026
                     JISYFDW(6, OUTCNT) = New String(CChar(" "), 84) '***予備                           char 027-110
 
                     JISYFDW(47, OUTCNT) = If(LenB(objcmdF("tb1_J0001")) < 10, objcmdF("tb1_J0001") & New String(CChar(" "), 10 - LenB(objcmdF("tb1_J0001"))), objcmdF("tb1_J0001")) '***制度名                  char 239-248

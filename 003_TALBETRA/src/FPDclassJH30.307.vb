@@ -86,7 +86,7 @@ Partial Public Class FPDCLASSjH30
                 Do Until rs.Read() = False
                     '一般PartV1保険者データの出力
                     Dim t年度 As Date = CDate(rs("tb1_NENDO"))
-                    新保険者番号 = Refer("保険者マスタ", "OLDHCD", "HCD=" & rs("tb1_HCD"))
+                    新保険者番号 = Refer("保険者マスタ", "OLDHCD", "HCD=" & rs("tb1_HCD") & " and TCD=" & rs("tb1_TCD"))
                     ' A "0" result from Refer counts as no value, so the record falls back to the
                     ' row's own HCD.
                     If 新保険者番号 = "0" Then 新保険者番号 = ""
@@ -104,7 +104,7 @@ Partial Public Class FPDCLASSjH30
                     ' The creation date is the day of the run, so the same data produces different
                     ' bytes on different days.
                     str出力 = str出力 & Date.Today.ToString("yyMMdd")                                    '5  Ｉ 10～15 6  データ作成年月日
-                    str出力 = str出力 & Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD"))).ToString("0")                  '6  Ｉ     16 1 作成者に関する区分
+                    str出力 = str出力 & Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD") & " and TCD=" & rs("tb1_TCD"))).ToString("0")                  '6  Ｉ     16 1 作成者に関する区分
                     str出力 = str出力 & New String(" ", 84)                                               '   Ｉ  17～100  84          【空白】
                     ' Each amount is 13 characters: a sign character ("0" when not negative, "-"
                     ' when negative) and then the absolute value in 12 zero-padded digits. For

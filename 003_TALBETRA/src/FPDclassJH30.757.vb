@@ -272,10 +272,10 @@ Partial Public Class FPDCLASSjH30
                     ' This is the date of the run, not NENDO, so the same data produces a
                     ' different record on a different day.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    ' The condition passed to Refer2 names HCD alone, without TCD, unlike the
+                    ' The condition passed to Refer2 names HCD and TCD, like the
                     ' EXISTS check in the main query. Format "0" writes at least one digit and
                     ' does not cut wider values.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & myReader("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & myReader("tb1_HCD") & " and TCD=" & myReader("tb1_TCD"))).ToString("0")
                     ' Fixed filler of 84 spaces.
                     JISYFDW(6, OUTCNT) = Space(84)
 

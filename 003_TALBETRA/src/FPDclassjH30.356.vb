@@ -97,7 +97,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")
                     '保険者区分
                     JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV",
-                                                   "HCD=" & R!tb1_HCD)).ToString("0")
+                                                   "HCD=" & R!tb1_HCD & " and TCD=" & R!tb1_TCD)).ToString("0")
                     'フィラー
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
                     '保険給付費（月途中利用者分（介護予防通所介護))(短期)77

@@ -118,7 +118,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(3, OUTCNT) = "12"
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     ' Val turns an empty or non-numeric result into "0".
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr1("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr1("tb1_HCD") & " and TCD=" & dr1("tb1_TCD"))).ToString("0")
                     JISYFDW(6, OUTCNT) = StrDup(84, " ")
                     'データ用明細部２行目
                     '「通所介護」
@@ -297,7 +297,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(2, OUTCNT) = Val(dr1("tb1_HCD")).ToString("000")
                     JISYFDW(3, OUTCNT) = "13"
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr1("tb1_HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr1("tb1_HCD") & " and TCD=" & dr1("tb1_TCD"))).ToString("0")
                     JISYFDW(6, OUTCNT) = StrDup(84, " ")
                     ' The new column's cell starts as Nothing, so concatenating gives just the
                     ' flags in W01–W12 order. For example, flags 1,1,0,0,0,0,0,0,0,0,0,1 give
