@@ -32,7 +32,7 @@ Partial Public Class FPDCLASSjH30
             ' JISYFDW needs columns 0 to OUTCNT and rows up to 136.
             For i As Integer = 0 To OUTCNT
                 Dim w保険者番号 As String
-                Dim w旧保険者 As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i))
+                Dim w旧保険者 As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i) & " and TCD=" & JISYFDW(1, i))
                 ' A "0" from the master counts as no old insurer number. Any other non-empty value
                 ' replaces the current number on the output line and in the sort key.
                 If w旧保険者 = "0" Then w旧保険者 = ""

@@ -184,7 +184,7 @@ Partial Public Class FPDCLASSjH30
             For CNT As Integer = 0 To OUTCNT Step 1
                 ' An insurer with an OLDHCD is written and sorted under that old code instead
                 ' of HCD, and "0" counts as no old code.
-                Dim stHCD As String = Refer("保険者マスタ", "OLDHCD", "HCD=" + JISYFDW(2, CNT))
+                Dim stHCD As String = Refer("保険者マスタ", "OLDHCD", "HCD=" + JISYFDW(2, CNT) + " and TCD=" + JISYFDW(1, CNT))
                 If stHCD = "0" Then stHCD = ""
                 Dim S2HCD As String = If(stHCD <> "", stHCD, JISYFDW(2, CNT))
                 '01

@@ -172,7 +172,7 @@ Partial Public Class FPDCLASSjH30
             For i As Integer = 0 To OUTCNT
                 ' When OLDHCD is present, it replaces HCD in both the output record and the sort
                 ' key. "0" counts as absent, the same as empty.
-                Dim st保コード As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i))
+                Dim st保コード As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i) & " and TCD=" & JISYFDW(1, i))
                 If st保コード = "0" Then
                     st保コード = ""
                 End If

@@ -49,7 +49,7 @@ Partial Public Class FPDCLASSjH30   '(20180424)'
             ' The bound is inclusive, so rows 0 through OUTCNT are written.
             For ii As Integer = 0 To OUTCNT
                 'データ作成
-                Dim cHokenjyaNo As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, ii))
+                Dim cHokenjyaNo As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, ii) & " and TCD=" & JISYFDW(1, ii))
                 ' A "0" from the master counts as no old number, so the current number in column 2
                 ' is used instead.
                 If cHokenjyaNo = "0" Then

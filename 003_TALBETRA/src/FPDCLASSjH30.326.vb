@@ -42,7 +42,7 @@ Partial Public Class FPDCLASSjH30
             For ix As Integer = 0 To OUTCNT Step 1
                 ' An OLDHCD of "0" means there is no old code, so the current code is kept. A
                 ' found old code replaces it in both the record and the sort key.
-                Dim sHCD As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, ix))
+                Dim sHCD As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, ix) & " and TCD=" & JISYFDW(1, ix))
                 If sHCD = "0" Then sHCD = ""
                 Dim 保険者番号 As String = If(sHCD <> "", sHCD, JISYFDW(2, ix))
 

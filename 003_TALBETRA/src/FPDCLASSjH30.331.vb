@@ -141,7 +141,7 @@ Partial Public Class FPDCLASSjH30
 
             For I As Integer = 0 To OUTCNT
 
-                Dim OLDHCD As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, I))
+                Dim OLDHCD As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, I) & " and TCD=" & JISYFDW(1, I))
                 If OLDHCD = "0" Then OLDHCD = ""
                 Dim NEWHCD As String = If(OLDHCD <> "", OLDHCD, JISYFDW(2, I))
 

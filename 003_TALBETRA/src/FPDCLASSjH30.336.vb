@@ -46,7 +46,7 @@ Partial Public Class FPDCLASSjH30
             For i = 0 To OUTCNT
 
                 Dim 新保険者番号 As String
-                新保険者番号 = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i))
+                新保険者番号 = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i) & " and TCD=" & JISYFDW(1, i))
                 ' A lookup result of "0" counts as no renumbering, so the record keeps its own
                 ' insurer code.
                 If 新保険者番号 = "0" Then

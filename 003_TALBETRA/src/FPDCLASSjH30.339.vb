@@ -33,7 +33,7 @@ Partial Public Class FPDCLASSjH30
             For cnt = 0 To OUTCNT
 
 
-                Dim 施術機関ＳＥＱ As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, cnt))
+                Dim 施術機関ＳＥＱ As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, cnt) & " and TCD=" & JISYFDW(1, cnt))
                 ' A lookup result of "0" counts as no mapping, so the number from JISYFDW(2) is
                 ' used instead.
                 If 施術機関ＳＥＱ = "0" Then

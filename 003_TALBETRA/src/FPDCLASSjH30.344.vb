@@ -51,7 +51,7 @@ Partial Public Class FPDCLASSjH30
                 Dim MM As String
                 ' A lookup result of "0" counts as no old code, so the record keeps its own code
                 ' from column 2.
-                MM = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, I))
+                MM = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, I) & " and TCD=" & JISYFDW(1, I))
                 If MM = "0" Then
                     MM = ""
                 End If

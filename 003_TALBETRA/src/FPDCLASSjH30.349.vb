@@ -39,7 +39,7 @@ Partial Public Class FPDCLASSjH30
             ' body never runs.
             For i As Integer = 0 To OUTCNT
                 Dim ostkﾎｹﾝｼｬ As String
-                ostkﾎｹﾝｼｬ = Me.Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i))
+                ostkﾎｹﾝｼｬ = Me.Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i) & " and TCD=" & JISYFDW(1, i))
                 ' A stored "0" means no legacy number, so the insurer falls back to HCD.
                 If ostkﾎｹﾝｼｬ = "0" Then
                     ostkﾎｹﾝｼｬ = ""

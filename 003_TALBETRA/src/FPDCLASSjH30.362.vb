@@ -42,7 +42,7 @@ Partial Public Class FPDCLASSjH30
             ' first index of JISYFDW is the field and the second is the row.
             For ROW As Integer = 0 To OUTCNT
 
-                Dim 保険者番号 As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, ROW))
+                Dim 保険者番号 As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, ROW) & " and TCD=" & JISYFDW(1, ROW))
                 ' A lookup result of "0" counts as no old code, so the row's own code in field 2
                 ' is used instead.
                 If 保険者番号 = "0" Then 保険者番号 = ""

@@ -44,7 +44,7 @@ Partial Public Class FPDCLASSjH30
 
                 ' A master value of "0" means no mapped code, so the insurer code from column 2 is
                 ' used instead.
-                HOKSCD = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, S))
+                HOKSCD = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, S) & " and TCD=" & JISYFDW(1, S))
                 If HOKSCD = "0" Then HOKSCD = ""
                 Dim KYOTU1 As String = IIf(HOKSCD <> "", HOKSCD, JISYFDW(2, S))
                 'グループ化項目

@@ -34,7 +34,7 @@ Partial Public Class FPDCLASSjH30
             For i = 0 To OUTCNT
                 ' A lookup result of "0" counts as no old number, and the current insurer number
                 ' is used instead.
-                Dim h As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i))
+                Dim h As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i) & " and TCD=" & JISYFDW(1, i))
                 If h = "0" Then h = ""
                 Dim w_hknjanum As String = If(h = "", JISYFDW(2, i), h)
                 Dim mDATA1 As String = JISYFDW(77, i) & JISYFDW(78, i) & JISYFDW(47, i) & JISYFDW(79, i) & JISYFDW(80, i) & JISYFDW(81, i) & JISYFDW(48, i) & JISYFDW(82, i) & JISYFDW(83, i) & JISYFDW(84, i) & JISYFDW(49, i) & JISYFDW(85, i) & JISYFDW(86, i) & JISYFDW(87, i) & JISYFDW(50, i) & JISYFDW(88, i) & JISYFDW(89, i) & JISYFDW(90, i) & JISYFDW(51, i) & JISYFDW(91, i) & JISYFDW(92, i) & JISYFDW(93, i) & JISYFDW(52, i) & JISYFDW(94, i) & JISYFDW(95, i) & JISYFDW(96, i) & JISYFDW(53, i) & JISYFDW(97, i) & JISYFDW(98, i) & JISYFDW(99, i) & JISYFDW(100, i) & JISYFDW(101, i) & JISYFDW(102, i) & JISYFDW(103, i) & JISYFDW(104, i)

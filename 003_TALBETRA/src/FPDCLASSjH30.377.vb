@@ -22,7 +22,7 @@ Partial Public Class FPDCLASSjH30
             ' OUTCNT is the last index, not a count. At -1 no record is built and the Finally
             ' block deletes the file.
             For idx As Integer = 0 To OUTCNT
-                Dim seikyu_hcd As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, idx))
+                Dim seikyu_hcd As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, idx) & " and TCD=" & JISYFDW(1, idx))
                 ' A stored "0" means no older number, so the current insurer number is used.
                 If seikyu_hcd = "0" Then seikyu_hcd = ""
 

@@ -45,7 +45,7 @@ Partial Public Class FPDCLASSjH30
 
                 '旧保険者番号に変換
                 Dim old As String
-                old = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, j))
+                old = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, j) & " and TCD=" & JISYFDW(1, j))
                 ' A former number of "0" counts as none.
                 If old = "0" Then old = ""
                 Dim JISHCD0 As String

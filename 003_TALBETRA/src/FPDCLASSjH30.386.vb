@@ -36,7 +36,7 @@ Partial Public Class FPDCLASSjH30
             ' OUTCNT is the last index, not a count: OUTCNT + 1 records are written, and -1 means
             ' none, so the loop body never runs.
             For i = 0 To OUTCNT
-                Dim wk As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i))
+                Dim wk As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i) & " and TCD=" & JISYFDW(1, i))
                 ' A master value of "0" means no old code, so the JISYF insurer code is used as it
                 ' stands.
                 If wk = "0" Then wk = ""

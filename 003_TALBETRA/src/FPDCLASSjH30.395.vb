@@ -38,7 +38,7 @@ Partial Public Class FPDCLASSjH30
             ' False overwrites any existing file, and code page 932 is Shift-JIS.
             Dim sw1 As New System.IO.StreamWriter(gPATH, False, enc1)
             For i As Integer = 0 To OUTCNT
-                Dim tmp保険者番号 As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i))
+                Dim tmp保険者番号 As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i) & " and TCD=" & JISYFDW(1, i))
                 ' A "0" from the lookup means there is no old insurer number, so the number in
                 ' JISYFDW(2, i) is used instead.
                 If tmp保険者番号 = "0" Then tmp保険者番号 = ""

@@ -51,7 +51,7 @@ Partial Public Class FPDCLASSjH30
             ' and an empty file is left for the Finally block to delete.
             For j = 0 To OUTCNT
                 Dim 旧保険者番号 As String
-                旧保険者番号 = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, j))
+                旧保険者番号 = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, j) & " and TCD=" & JISYFDW(1, j))
                 ' A lookup result of "0" counts as no old number on file, just like an empty
                 ' result. In both cases the current number JISYFDW(2, j) is used.
                 If 旧保険者番号 = "0" Then 旧保険者番号 = ""

@@ -57,7 +57,7 @@ Partial Public Class FPDCLASSjH30
             ' The bound is inclusive, so OUTCNT + 1 rows are processed.
             For i As Integer = 0 To OUTCNT
                 ' The lookup uses the current code in field 2.
-                Dim OldHCD As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i))
+                Dim OldHCD As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i) & " and TCD=" & JISYFDW(1, i))
                 ' A result of "0" is treated the same as having no former code.
                 If OldHCD = "0" Then OldHCD = ""
                 ' The former code takes precedence over field 2 whenever one was found.

@@ -42,7 +42,7 @@ Partial Public Class FPDCLASSjH30
             For zz = 0 To OUTCNT
                 ' A result of "0" from the master lookup is treated the same as no old number. In
                 ' either case the current insurer number in field 2 is used.
-                Dim wHCD As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, zz))
+                Dim wHCD As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, zz) & " and TCD=" & JISYFDW(1, zz))
                 If wHCD = "0" Then wHCD = ""
                 Dim sHCD As String = If(wHCD <> "", wHCD, JISYFDW(2, zz))
 

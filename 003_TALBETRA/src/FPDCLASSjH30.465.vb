@@ -34,7 +34,7 @@ Partial Public Class FPDCLASSjH30
                 ' Record i is column i of JISYFDW, so OUTCNT must not exceed that dimension's
                 ' upper bound; -1 skips the loop.
                 For i As Integer = 0 To OUTCNT
-                    Dim w保険者マスタHCD As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i))
+                    Dim w保険者マスタHCD As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i) & " and TCD=" & JISYFDW(1, i))
                     ' The lookup result "0" is treated as having no old code, so the current code
                     ' in row 2 is used instead.
                     If w保険者マスタHCD = "0" Then w保険者マスタHCD = ""

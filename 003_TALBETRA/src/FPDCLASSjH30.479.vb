@@ -53,7 +53,7 @@ Partial Public Class FPDCLASSjH30
             For ct As Integer = 0 To OUTCNT
                 ' An OLDHCD of "0" from the insurer master counts as none, and the record's own
                 ' code in field 2 is kept.
-                Dim hcode As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, ct))
+                Dim hcode As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, ct) & " and TCD=" & JISYFDW(1, ct))
                 If hcode = "0" Then
                     hcode = ""
                 End If

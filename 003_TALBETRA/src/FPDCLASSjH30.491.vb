@@ -45,7 +45,7 @@ Partial Public Class FPDCLASSjH30
             ' The upper bound is inclusive; OUTCNT = -1 skips the loop.
             For ix As Integer = 0 To OUTCNT
                 '保険者マスタ照会
-                Dim 旧保険者番号 As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, ix))
+                Dim 旧保険者番号 As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, ix) & " and TCD=" & JISYFDW(1, ix))
                 ' A returned "0" is treated as no old number.
                 If 旧保険者番号 = "0" Then 旧保険者番号 = ""
                 ' The old insurer number wins when present; otherwise the record's own field 2 is

@@ -50,7 +50,7 @@ Partial Public Class FPDCLASSjH30
             For i As Integer = 0 To OUTCNT
                 '■厚労省開発の変換テーブルを使って変換をする
                 '保険者番号は旧保険者番号に変換する
-                Dim st As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i))
+                Dim st As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i) & " and TCD=" & JISYFDW(1, i))
 
                 ' A mapping result of "0" counts as no old code, so the insurer number from column
                 ' 2 is kept as it is.

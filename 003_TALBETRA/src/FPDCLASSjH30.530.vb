@@ -50,7 +50,7 @@ Partial Public Class FPDCLASSjH30
                 ' The lookup result "0", an empty string or Nothing all mean there is no old
                 ' number. VB string comparison treats Nothing as "", so h_s_DATE then falls back
                 ' to the current number in column 2.
-                h_jj = Refer("保険者マスタ", "OLDHCD", "HCD=" + JISYFDW(2, i))
+                h_jj = Refer("保険者マスタ", "OLDHCD", "HCD=" + JISYFDW(2, i) + " and TCD=" + JISYFDW(1, i))
                 If h_jj = "0" Then h_jj = ""
                 h_s_DATE = If(h_jj <> "", h_jj, JISYFDW(2, i))
 

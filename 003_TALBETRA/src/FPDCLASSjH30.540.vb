@@ -41,7 +41,7 @@ Partial Public Class FPDCLASSjH30
             For cnt = 0 To OUTCNT
 
                 Dim ﾎｹﾝｼｬﾊﾞﾝｺﾞｳ As String
-                ﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, cnt))
+                ﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, cnt) & " and TCD=" & JISYFDW(1, cnt))
                 ' A result of "0" is taken as no old number, so the line falls back to the HCD
                 ' value from field 2.
                 If ﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = "0" Then ﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = ""

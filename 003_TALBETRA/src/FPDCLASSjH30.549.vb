@@ -43,7 +43,7 @@ Partial Public Class FPDCLASSjH30
             Dim swResult As New System.IO.StreamWriter(gPATH, False, Sjisenc)
 
             For i = 0 To OUTCNT
-                Dim 旧保険者番号 As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i))
+                Dim 旧保険者番号 As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i) & " and TCD=" & JISYFDW(1, i))
                 ' An old number of "0" counts as none, so the current number from field 2 is used.
                 If 旧保険者番号 = "0" Then 旧保険者番号 = ""
                 Dim 保険者番号 As String

@@ -58,7 +58,7 @@ Partial Public Class FPDCLASSjH30
                 Dim fCol As String
 
                 '保険者変更を反映
-                fCol = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i))
+                fCol = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i) & " and TCD=" & JISYFDW(1, i))
 
                 ' A lookup result of "0" counts as no former code, so the current code in field 2
                 ' is kept.

@@ -57,7 +57,7 @@ Partial Public Class FPDCLASSjH30
                 '保険者別にしない必要がある
                 '前処理のJISYFDWと書き込みデータは同じでＯＫ
                 ''-----------------------------------
-                旧保険者 = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i))
+                旧保険者 = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i) & " and TCD=" & JISYFDW(1, i))
                 ' An OLDHCD of "0" counts as no former number, and the current HCD is sent
                 ' instead.
                 If 旧保険者 = "0" Then

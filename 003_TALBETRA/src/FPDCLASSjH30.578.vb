@@ -45,7 +45,7 @@ Partial Public Class FPDCLASSjH30
             ' when OUTCNT is -1. JISYFDW must have row 140 and column OUTCNT.
             For i = 0 To OUTCNT
                 'V2.09-S
-                wkHky = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i))
+                wkHky = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i) & " and TCD=" & JISYFDW(1, i))
                 'V2.09-E
                 If wkHky = "0" Then
                     wkHky = ""

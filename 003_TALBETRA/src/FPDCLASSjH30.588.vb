@@ -32,7 +32,7 @@ Partial Public Class FPDCLASSjH30
             Dim listWriter As New StreamWriter(gPATH, False, enc)
 
             For i As Integer = 0 To OUTCNT
-                Dim w_OldHcd As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i))
+                Dim w_OldHcd As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i) & " and TCD=" & JISYFDW(1, i))
                 ' A stored "0" means the insurer has no old code.
                 If w_OldHcd = "0" Then w_OldHcd = ""
                 ' When an old insurer code exists it replaces the current one, both in the written

@@ -39,7 +39,7 @@ Partial Public Class FPDCLASSjH30
             ' means no records. JISYFDW is indexed as (field, record).
             For j As Integer = 0 To OUTCNT
                 Dim 新保険者番号 As String = ""
-                新保険者番号 = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, j))
+                新保険者番号 = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, j) & " and TCD=" & JISYFDW(1, j))
                 ' A lookup result of "0" counts as no replacement, the same as an empty one.
                 If 新保険者番号 = "0" Then
                     新保険者番号 = ""

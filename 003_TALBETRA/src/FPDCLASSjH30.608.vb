@@ -55,7 +55,7 @@ Partial Public Class FPDCLASSjH30
 
                 '2006/09/26 旧保険者番号取得
                 '旧保険者番号変換
-                旧保険者番号 = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i))
+                旧保険者番号 = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i) & " and TCD=" & JISYFDW(1, i))
                 ' An old insurer number of "0" counts as no mapping, so the current number is
                 ' used.
                 If 旧保険者番号 = "0" Then

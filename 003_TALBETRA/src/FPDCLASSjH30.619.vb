@@ -57,7 +57,7 @@ Partial Public Class FPDCLASSjH30
 
                 ' A result of "0" counts as having no old number, and the current number
                 ' JISYFDW(2, i) is used instead.
-                strHokenja = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i))
+                strHokenja = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i) & " and TCD=" & JISYFDW(1, i))
                 If strHokenja = "0" Then strHokenja = ""
                 strHokenja2 = If(strHokenja <> "", strHokenja, JISYFDW(2, i))
 

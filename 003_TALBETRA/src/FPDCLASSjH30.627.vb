@@ -49,7 +49,7 @@ Partial Public Class FPDCLASSjH30
 
 
                 '保険者ランダムファイルに同じ新保険者コードがあればそれを優先する
-                Dim AtHokCode__ As String = Me.Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i))
+                Dim AtHokCode__ As String = Me.Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i) & " and TCD=" & JISYFDW(1, i))
                 ' A lookup result of "0" is treated as no newer code, so the row's own insurer
                 ' code is used instead.
                 If AtHokCode__ = "0" Then

@@ -50,7 +50,7 @@ Partial Public Class FPDCLASSjH30
 
             For i As Integer = 0 To OUTCNT
 
-                Dim wHCD As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i))
+                Dim wHCD As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i) & " and TCD=" & JISYFDW(1, i))
 
                 ' A lookup result of "0" is treated like no result, so the row keeps its own
                 ' number from column 2.

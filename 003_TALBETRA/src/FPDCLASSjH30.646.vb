@@ -45,7 +45,7 @@ Partial Public Class FPDCLASSjH30
             ' OUTCNT is the last record index, not a count: -1 skips the loop and 0 means one
             ' record. JISYFDW is indexed as (field, record).
             For k As Integer = 0 To OUTCNT
-                Dim myval As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, k))
+                Dim myval As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, k) & " and TCD=" & JISYFDW(1, k))
                 ' An old code of "0" counts as no mapping, so the code in field 2 is used.
                 If myval = "0" Then myval = ""
                 Dim myHCD As String = If(myval <> "", myval, JISYFDW(2, k))

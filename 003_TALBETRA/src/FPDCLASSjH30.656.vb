@@ -45,7 +45,7 @@ Partial Public Class FPDCLASSjH30
                 '********************************
 
                 '保険者番号の導出（取得できない場合は所在地コード）
-                Dim vHCD As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, a0))
+                Dim vHCD As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, a0) & " and TCD=" & JISYFDW(1, a0))
                 ' A result of "0" is treated like no result, so the record falls back to the code
                 ' in column 2.
                 If vHCD = "0" Then vHCD = ""

@@ -42,7 +42,7 @@ Partial Public Class FPDCLASSjH30
 
             For i1 As Integer = 0 To OUTCNT
                 Dim BANCODE As String
-                Dim r As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i1))
+                Dim r As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i1) & " and TCD=" & JISYFDW(1, i1))
                 ' A stored old code of "0" counts as no old code, so the record keeps its own
                 ' insurer code.
                 If r = "0" Then r = ""

@@ -48,7 +48,7 @@ Partial Public Class FPDCLASSjH30
             For i As Integer = 0 To OUTCNT
                 Dim inscd1 As String
 
-                inscd1 = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i))
+                inscd1 = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i) & " and TCD=" & JISYFDW(1, i))
                 ' A result of "0" is treated the same as no result, and the row's own code is
                 ' kept.
                 If inscd1 = "0" Then inscd1 = ""

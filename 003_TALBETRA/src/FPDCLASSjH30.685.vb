@@ -52,7 +52,7 @@ Partial Public Class FPDCLASSjH30
                 Dim W対象保険者番号 As String
                 ' A result of "0" is treated as no mapping, so the record's own code in row 2 is
                 ' used instead.
-                W対象保険者番号 = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i)) '20190506 文字⇒　数字 
+                W対象保険者番号 = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i) & " and TCD=" & JISYFDW(1, i)) '20190506 文字⇒　数字 
                 If W対象保険者番号 = "0" Then W対象保険者番号 = ""
 
                 Dim W対象保険者番号V As String

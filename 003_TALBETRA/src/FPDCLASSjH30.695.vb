@@ -44,7 +44,7 @@ Partial Public Class FPDCLASSjH30
             ' the loop does not run, and the Finally block deletes the file.
             For I As Integer = 0 To OUTCNT
 
-                Dim JIGYOUSYA_SCD As String = Refer("保険者マスタ", "OLDHCD", "HCD=" + JISYFDW(2, I))
+                Dim JIGYOUSYA_SCD As String = Refer("保険者マスタ", "OLDHCD", "HCD=" + JISYFDW(2, I) + " and TCD=" + JISYFDW(1, I))
                 ' An old number of "0" counts as no old number, so the current insurer number is
                 ' used instead.
                 If JIGYOUSYA_SCD = "0" Then

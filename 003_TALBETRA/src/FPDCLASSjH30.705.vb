@@ -52,7 +52,7 @@ Partial Public Class FPDCLASSjH30
             ' it.
             For i = 0 To OUTCNT
 
-                旧保険者 = Refer("保険者マスタ", "OLDHCD", "HCD=" + JISYFDW(2, i))
+                旧保険者 = Refer("保険者マスタ", "OLDHCD", "HCD=" + JISYFDW(2, i) + " and TCD=" + JISYFDW(1, i))
                 ' A former code of "0" means there is none, so the current insurer code in field 2
                 ' is used instead.
                 If 旧保険者 = "0" Then

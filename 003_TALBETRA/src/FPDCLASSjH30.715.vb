@@ -51,7 +51,7 @@ Partial Public Class FPDCLASSjH30
 
             For I = 0 To OUTCNT
                 ' Looks up OLDHCD in the insurer master using the row's own number in column 2.
-                Dim HokenjyaBango As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, I))
+                Dim HokenjyaBango As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, I) & " and TCD=" & JISYFDW(1, I))
                 ' A result of "0" counts as no match, so the row keeps the number from column 2.
                 If HokenjyaBango = "0" Then HokenjyaBango = ""
                 Dim 保険者番号 As String = If(HokenjyaBango <> "", HokenjyaBango, JISYFDW(2, I))

@@ -49,7 +49,7 @@ Partial Public Class FPDCLASSjH30
 
                 '旧保険者番号取得
                 Dim wk As String
-                wk = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i)) ' HCD＝住所地特例者も検索対象とする
+                wk = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i) & " and TCD=" & JISYFDW(1, i)) ' HCD＝住所地特例者も検索対象とする
                 ' The master table returns "0" when there is no former code, so it is treated the
                 ' same as an empty result.
                 If wk = "0" Then wk = ""

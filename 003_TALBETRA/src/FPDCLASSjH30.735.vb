@@ -32,7 +32,7 @@ Partial Public Class FPDCLASSjH30
             For i As Integer = 0 To OUTCNT
                 ' A result of "0" is treated as no mapping, so the record keeps its own insurer
                 ' number.
-                str2 = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i))
+                str2 = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i) & " and TCD=" & JISYFDW(1, i))
                 If str2 = "0" Then str2 = ""
                 Dim 保険者番号 = If(str2 <> "", str2, JISYFDW(2, i))
 

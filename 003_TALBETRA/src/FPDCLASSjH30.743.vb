@@ -44,7 +44,7 @@ Partial Public Class FPDCLASSjH30
             For i As Integer = 0 To OUTCNT
                 ' A mapped number of "0" counts as no mapping, so the record's own insurer number
                 ' is used.
-                Dim gHCD As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i)) 'OLDHCD　 
+                Dim gHCD As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i) & " and TCD=" & JISYFDW(1, i)) 'OLDHCD　 
                 If gHCD = "0" Then
                     gHCD = ""
                 End If

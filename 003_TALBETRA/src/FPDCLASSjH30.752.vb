@@ -153,7 +153,7 @@ Partial Public Class FPDCLASSjH30
                 Dim ds$
                 ' An OLDHCD other than "0" or empty replaces the insurer number in both the record
                 ' and the sort key, so output is ordered by the reported number.
-                ds = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i))
+                ds = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i) & " and TCD=" & JISYFDW(1, i))
                 If ds = "0" Then ds = ""
                 Dim _hnum$ = If(ds <> "", ds, JISYFDW(2, i))
                 Dim ckyu$

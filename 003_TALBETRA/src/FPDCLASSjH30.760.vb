@@ -185,7 +185,7 @@ step1:
 
             For row As Integer = 0 To OUTCNT
                 '保険者番号前
-                Dim 保険者番号前 As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, row))
+                Dim 保険者番号前 As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, row) & " and TCD=" & JISYFDW(1, row))
                 ' An old insurer number of "0" counts as none. Any other old number replaces the
                 ' current code in the written line and in the sort key.
                 If 保険者番号前 = "0" Then

@@ -185,7 +185,7 @@ Partial Public Class FPDCLASSjH30
                 Dim ghokensha As String
                 ' When an old insurer number exists it replaces HCD, both in the output and in the
                 ' sort key. "0" counts as no old number.
-                ghokensha = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, TI))
+                ghokensha = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, TI) & " and TCD=" & JISYFDW(1, TI))
                 If ghokensha = "0" Then ghokensha = ""
                 Dim g保険者番号 As String = If(ghokensha <> "", ghokensha, JISYFDW(2, TI))
 

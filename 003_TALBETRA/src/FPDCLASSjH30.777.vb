@@ -165,7 +165,7 @@ Partial Public Class FPDCLASSjH30
 
                 ' The insurer number is concatenated unquoted into the condition, e.g. "HCD=007".
                 ' A result of "0" is treated the same as having no old number.
-                Dim OLDHCD As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i))
+                Dim OLDHCD As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i) & " and TCD=" & JISYFDW(1, i))
                 If OLDHCD = "0" Then
                     OLDHCD = ""
                 End If

@@ -59,7 +59,7 @@ Partial Public Class FPDCLASSjH30
 
                 '******
                 '旧保険者番号に変換
-                str保険者番号 = Refer("保険者マスタ", "OLDHCD", "HCD=" + JISYFDW(2, i))
+                str保険者番号 = Refer("保険者マスタ", "OLDHCD", "HCD=" + JISYFDW(2, i) + " and TCD=" + JISYFDW(1, i))
                 ' A lookup result of "0" counts as no old number. With no old number, the current
                 ' insurer number JISYFDW(2, i) is sent instead.
                 If (str保険者番号 = "0") Then
