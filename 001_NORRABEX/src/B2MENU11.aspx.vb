@@ -200,7 +200,7 @@ Public Class B2MENU11
             Dim wTNM As String = cm.Refer("都道府県ﾏｽﾀ", "TNM", "TCD = " & TCD.Text, "")
             TNM.Text = wTNM
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-            Dim wHNM As String = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            Dim wHNM As String = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
             HNM.Text = wHNM
 
             状況1.ReadOnly = True
@@ -684,7 +684,7 @@ Public Class B2MENU11
 
         If HCD.Text = "" Then
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-            Dim wHNM As String = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            Dim wHNM As String = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, "")
             HNM.Text = wHNM
         End If
 
@@ -886,7 +886,7 @@ Public Class B2MENU11
         Session("Param") = pm
 
         HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-        Dim wHNM As String = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+        Dim wHNM As String = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, "")
         HNM.Text = wHNM
 
         Call Prs_有無Set()

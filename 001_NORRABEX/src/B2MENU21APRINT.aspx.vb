@@ -170,7 +170,7 @@ Public Class B2MENU21
             TCD.Text = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString("00")
             TNM.Text = cm.Refer("都道府県ﾏｽﾀ", "TNM", "TCD = " & TCD.Text, "")
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
 
             状況1.ReadOnly = True
             状況2.ReadOnly = True
@@ -597,7 +597,7 @@ Public Class B2MENU21
         Prs_ClientCtrl()
         If HCD.Text = "" Then   'HCDのテキストボックスが複保のみ保険者が表示され処理後にクリアされるため
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, "")
         End If
         If 複保.Checked = True Then
             Prs_ボタンCtrlFk()
@@ -611,7 +611,7 @@ Public Class B2MENU21
 
         If HCD.Text = "" Then   'HCDのテキストボックスが複保のみ保険者が表示され処理後にクリアされるため
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, "")
         End If
 
         If 複保.Checked = False Then
@@ -757,7 +757,7 @@ Public Class B2MENU21
         pm.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = HCD.Text
         Session("Param") = pm
         HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-        HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+        HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, "")
         Prs_有無Set()
         Prs_状況Set()
         Prs_ボタンCtrl()

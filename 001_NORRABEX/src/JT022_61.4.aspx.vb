@@ -402,7 +402,7 @@ Partial Class JT022画61
             ' The lookup condition compares TCD with the padded text, unquoted.
             TNM.Text = cm.Refer("都道府県ﾏｽﾀ", "TNM", "TCD = " & TCD.Text, "")
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
             ' Data_Set must run before the focus loop, because filling the fields does not change
             ' their ReadOnly or Visible state, and the loop depends on those states.
             Call Data_Set()

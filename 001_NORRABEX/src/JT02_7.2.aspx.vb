@@ -160,7 +160,7 @@ Public Class JT02画7
             TCD.Text = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString("00")     '2021/3/4 道府県⇒都道府県
             TNM.Text = cm.Refer("都道府県ﾏｽﾀ", "TNM", "TCD = " + TCD.Text, "")          '2021/3/4 道府県⇒都道府県
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " + HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " + HCD.Text + " and TCD = " + TCD.Text, "")
 
             ' This must run after TCD and HCD are filled in, because Gamen_Set builds its name
             ' lookups from those label texts.
@@ -573,7 +573,7 @@ Public Class JT02画7
         '2021/3/4 道府県⇒都道府県
         TNM.Text = cm.Refer("都道府県ﾏｽﾀ", "TNM", "TCD=" + TCD.Text, "")
         ' This lookup also matches on TCD. Once a row is loaded, the insurer name shown replaces
-        ' the HCD-only lookup done in Page_Load.
+        ' the one looked up in Page_Load.
         HNM.Text = cm.Refer("保険者マスタ", "HNM", "TCD=" + TCD.Text + " And HCD=" + HCD.Text, "")
         ' No new stamp is pending until a save starts. Data_Update fills index 0 just before
         ' building the UPDATE.

@@ -158,7 +158,7 @@ Public Class B1MENU11
                 TCD.Text = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString("00")
                 TNM.Text = cm.Refer("都道府県ﾏｽﾀ", "TNM", "TCD = " + TCD.Text, "")
                 HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-                HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " + HCD.Text, "")
+                HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " + HCD.Text + " and TCD = " + TCD.Text, "")
                 状況1.ReadOnly = True
                 状況2.ReadOnly = True
                 状況3.ReadOnly = True
@@ -554,7 +554,7 @@ Public Class B1MENU11
 
         If HCD.Text = "" Then
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " + HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " + HCD.Text & " and TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, "")
         End If
         If 複保.Checked = False Then
             If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ >= StHcd組 And gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ <= EdHcd組 Then
@@ -670,7 +670,7 @@ Public Class B1MENU11
         pm.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = CInt(HCD.Text)
         Session("Param") = pm
         HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-        HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " + HCD.Text, "")
+        HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " + HCD.Text & " and TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, "")
 
         Call Prs_有無Set()
         Call Prs_状況Set()

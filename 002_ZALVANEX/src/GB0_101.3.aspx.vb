@@ -382,7 +382,7 @@ Partial Public Class GB0画101
             ' The lookup condition is built from the padded display text, e.g. "TCD = 05", so a
             ' change to the display format also changes this query.
             TNM.Text = cm.Refer("都道府県ﾏｽﾀ", "TNM", "TCD = " & TCD.Text, "")
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
             ' NENDO and TUKI carry the dates as yyyy/MM/dd text.
             NENDO.Text = gﾈﾝﾄﾞ.ToString("yyyy/MM/dd")
             TUKI.Text = gﾈﾝｹﾞﾂ.ToString("yyyy/MM/dd")

@@ -356,7 +356,7 @@ Partial Public Class GB0画111
             ' The condition is built from the session's numeric codes, not from anything typed on
             ' the page.
             TNM.Text = cm.Refer("都道府県ﾏｽﾀ", "TNM", "TCD = " + TCD.Text, "")
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " + HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " + HCD.Text + " and TCD = " + TCD.Text, "")
             NENDO.Text = gﾈﾝﾄﾞ.ToString("yyyy/MM/dd")
             TUKI.Text = gﾈﾝｹﾞﾂ.ToString("yyyy/MM/dd")
 

@@ -357,7 +357,7 @@ Partial Public Class GB0画81
             ' The names are looked up with the zero-padded codes built just above, so the lookup
             ' depends on that formatting.
             TNM.Text = cm.Refer("都道府県ﾏｽﾀ", "TNM", "TCD = " & TCD.Text, "")
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
             NENDO.Text = gﾈﾝﾄﾞ.ToString("yyyy/MM/dd")                            'H2007.11.15集計表
             TUKI.Text = gﾈﾝｹﾞﾂ.ToString("yyyy/MM/dd")                           'H2007.11.15集計表
             前月.Text = gﾈﾝｹﾞﾂ.AddMonths(-1).ToString("yyyy/MM/dd")           'H2007.11.15集計表

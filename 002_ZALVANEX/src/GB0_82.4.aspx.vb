@@ -354,7 +354,7 @@ Partial Public Class GB0画82
 
             HNM.Text = cm.Refer("保険者マスタ",
                          "HNM",
-                         "HCD = " & HCD.Text,
+                         "HCD = " & HCD.Text & " and TCD = " & TCD.Text,
                          "")
 
             '年月

@@ -423,7 +423,7 @@ Partial Public Class GB0画91
             ' The lookup filters are built from the padded codes just set, so these lookups must
             ' follow the two lines above.
             TNM.Text = cm.Refer("都道府県ﾏｽﾀ", "TNM", "TCD = " & TCD.Text, "")
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
 
 
             NENDO.Text = gﾈﾝﾄﾞ.ToString("yyyy/MM/dd")

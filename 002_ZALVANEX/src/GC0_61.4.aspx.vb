@@ -451,7 +451,7 @@ Partial Public Class GC0画61
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
             ' An empty string is passed as the last argument when the lookup finds no name.
             TNM.Text = cm.Refer("都道府県ﾏｽﾀ", "TNM", "TCD = " & TCD.Text, "")
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
             ' The hidden fields carry the year and month as "yyyy/MM/dd" strings.
             NENDO.Text = gﾈﾝﾄﾞ.ToString("yyyy/MM/dd")
             TUKI.Text = gﾈﾝｹﾞﾂ.ToString("yyyy/MM/dd")

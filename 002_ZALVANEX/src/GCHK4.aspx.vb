@@ -92,7 +92,7 @@ Public Class GCHK4
             TCD.Text = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString("00")
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
             TNM.Text = cm.Refer("都道府県ﾏｽﾀ", "TNM", "TCD = " + TCD.Text, "")
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " + HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " + HCD.Text + " and TCD = " + TCD.Text, "")
             一括処理.OnClientClick = "return confirm('一括チェック処理を行いますか？');" 'アラート
             ' When gopt1 is "0" or empty, the message mentions only the △ mark.
             If gopt1 = "0" Or gopt1 = "" Then
@@ -281,7 +281,7 @@ Public Class GCHK4
         ' box is unchecked.
         If HCD.Text = "" Then
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " + HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " + HCD.Text & " and TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, "")
         End If
         複数保険者設定.Enabled = False
         複数保険者設定.ForeColor = Color.Gray

@@ -209,7 +209,7 @@ Partial Public Class HT012画52
             ' The insurer number is shown as three digits and used unchanged in the insurer lookup
             ' below.
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")                                          '保険者番号
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")                   '保険者名
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")                   '保険者名
 
             '画面初期データセット
             Call Data_Set()

@@ -140,7 +140,7 @@ Public Class H_訂正報一覧
             ' The lookups use the padded text in TCD1 and HCD1, so those two boxes must be filled
             ' first.
             TNAME1.Text = cm.Refer("都道府県ﾏｽﾀ", "TNM", "TCD = " & TCD1.Text, "")
-            HNAME1.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD1.Text, "")
+            HNAME1.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD1.Text & " and TCD = " & TCD1.Text, "")
 
             'データ取得
             Gamen_Set()

@@ -408,7 +408,7 @@ Public Class 月報メモ
         Data_Update()
 
 		'ログ出力
-		cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝｹﾞﾂ, cm.Refer("保険者マスタ", "HNM", "HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, ""), "事業月報", "メモ入力", "")
+		cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝｹﾞﾂ, cm.Refer("保険者マスタ", "HNM", "HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & " and TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, ""), "事業月報", "メモ入力", "")
 	
         '呼び出し元を再表示
         Dim script As String = ""

@@ -597,7 +597,7 @@ Partial Public Class HJERR様
             ' above changes the key passed to the lookup.
             TNM.Text = cm.Refer("都道府県ﾏｽﾀ", "TNM", "TCD = " & TCD.Text, "")
             ' The insurer name is looked up the same way, keyed on the three-digit code text.
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
             Dim i As Integer
 
             ' Every index from 1 to 272 needs all four controls (KBN, 様式, 正誤 and 詳細 with a

@@ -153,7 +153,7 @@ Public Class J0102画
             TNM.Text = cm.Refer("都道府県ﾏｽﾀ", "TNM", "TCD = " & TCD.Text, "")
             '保険者
             HCD.Text = (gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ).ToString("000")
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
 
 
             Data_Set()

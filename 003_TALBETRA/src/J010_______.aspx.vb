@@ -1052,7 +1052,7 @@ Partial Public Class J070311F画
             ' "000" pads to three digits, for example 12 gives "012", so the name lookup filter
             ' reads "HCD = 012".
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
 
             'コントロール操作後処理
             'コントロール転送後処理

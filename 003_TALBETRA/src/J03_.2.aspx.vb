@@ -161,7 +161,7 @@ Partial Public Class J03画
 
             ' The code is padded to three digits, as 5 to "005".
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")                   '//保険者コード
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")   '//保険者名
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")   '//保険者名
 
             Call Data_Set()
 

@@ -209,7 +209,7 @@ Partial Public Class J05画
             ' TCD.Text and HCD.Text come from the formatted numbers above, so the condition holds
             ' only digits.
             TNM.Text = cm.Refer("都道府県ﾏｽﾀ", "TNM", "TCD = " & TCD.Text, "")
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
 
             ' NENDO is filled but hidden; the visible year appears only in the heading.
             NENDO.Text = cm.GetWareki(gﾈﾝﾄﾞ.ToString("yyyyMMdd")) & "年度"

@@ -587,7 +587,7 @@ Partial Public Class J06001Z画
             TNM.Text = cm.Refer("都道府県ﾏｽﾀ", "TNM", "TCD = " & TCD.Text, "")
             ' The same applies to the insurer: insurer 5 gives "HCD = 005".
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
 
             ''''''''''''''''''''''''''''''''''''''''''''''
             'ﾗﾍﾞﾙ設定

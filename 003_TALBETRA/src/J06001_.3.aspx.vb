@@ -788,7 +788,7 @@ Partial Public Class J06001画
             ' TCD must be set before this line. The same order holds for HCD before HNM.
             TNM.Text = cm.Refer("都道府県ﾏｽﾀ", "TNM", "TCD = " + TCD.Text, "")
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " + HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " + HCD.Text + " and TCD = " + TCD.Text, "")
             'ラベル
             Dim Year() As String = {"{0}年 3月から", "{0}年 2月まで"}
             Dim result() As String = cm.CreateItemStringWithPeriod(Year, gﾈﾝﾄﾞ.ToString("yyyyMMdd"), 1)

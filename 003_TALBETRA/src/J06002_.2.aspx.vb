@@ -357,7 +357,7 @@ Partial Public Class J06002画
             ' written into TCD and HCD.
             Me.TNM.Text = cm.Refer("都道府県ﾏｽﾀ", "TNM", "TCD = " & Me.TCD.Text, "")
             Me.HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-            Me.HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & Me.HCD.Text, "")
+            Me.HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & Me.HCD.Text & " and TCD = " & Me.TCD.Text, "")
             ' The two labels are filled from the fiscal year by the common helper. itm is reused
             ' below for the second period pair.
             Dim itm As String() = {"{0}年 3月から", "{0}年 2月まで"}

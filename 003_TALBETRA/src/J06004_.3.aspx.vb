@@ -297,7 +297,7 @@ Partial Public Class J06004画
             ' Same as for TCD: 7 becomes "007", and HNM's lookup reads HCD.Text, so the order must
             ' stay.
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
 
             Label1000.Text = "平成24年 2月以前の"
             Label1001.Text = "平成24年 3月以前の"

@@ -281,7 +281,7 @@ Public Class J060112Z画
 
             ' The code is padded to three digits, e.g. 5 becomes "005".
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
 
             'データセット
             Data_Set()

@@ -846,7 +846,7 @@ Partial Public Class J060112画
         ' The insurer number is padded to three digits, so 12 gives "012" and the filter "HCD =
         ' 012". HCD must be set before the lookup below reads it.
         HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-        HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+        HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
 
         'ﾃﾞｰﾀ表示
         Data_Set()

@@ -861,7 +861,7 @@ Partial Public Class J060113画
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
             ' The insurer number is padded to at least three digits. For example, 12 gives "012"
             ' and the filter "HCD = 012", while 1234 stays "1234".
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
 
             'データセット
             Call Data_Set()

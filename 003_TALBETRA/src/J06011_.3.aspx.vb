@@ -448,7 +448,7 @@ Partial Public Class J06011画
             Dim p_where As String = "TCD = " & TCD.Text
             TNM.Text = cm.Refer("都道府県ﾏｽﾀ", "TNM", p_where, "")
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-            p_where = "HCD = " & HCD.Text
+            p_where = "HCD = " & HCD.Text & " and TCD = " & TCD.Text
             HNM.Text = cm.Refer("保険者マスタ", "HNM", p_where, "")
 
             ' Runs after the heading fields are set; when no row is found the entry boxes keep

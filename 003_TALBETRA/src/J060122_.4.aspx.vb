@@ -389,7 +389,7 @@ Partial Public Class J060122画
             TNM.Text = cm.Refer("都道府県ﾏｽﾀ", "TNM", "TCD = " & TCD.Text, "")
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
             ' HCD.Text is likewise built from integer formatting and holds only the 3 digits.
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
             '更新＆DBアクセス(READ)
             Data_Set()
             'カーソル表示

@@ -594,7 +594,7 @@ Partial Public Class J06031画
             ' The insurer code is padded to three digits, e.g. 5 becomes "005", which gives
             ' the condition "HCD = 005".
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
 
             ' The data is loaded before the focus search, and the return value is not checked.
             ' A failed load still leaves the page shown.

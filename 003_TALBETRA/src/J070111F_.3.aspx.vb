@@ -830,7 +830,7 @@ Partial Public Class J070111F画
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
             ' As with the prefecture, the filter comes from the number just formatted into
             ' HCD.Text, for example "HCD = 301".
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
 
             ' Data_Set runs after all ReadOnly and Visible settings and the master names are in
             ' place, and before the focus search. The search therefore sees the controls as

@@ -1660,7 +1660,7 @@ Partial Public Class J070112F画
             ' condition on the next line reads HCD = 045. As with TCD, the displayed text and the
             ' lookup condition change together.
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
 
             'データセット
             Data_Set()

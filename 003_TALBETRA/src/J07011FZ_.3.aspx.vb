@@ -1640,7 +1640,7 @@ Partial Public Class J07011FZ画
         ' = 042". As with TCD, this assignment must come before the lookup that reads it. For
         ' values below 1000 these are the same digits as the gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ part of gchkkey.
         HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-        HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " + HCD.Text, "")
+        HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " + HCD.Text + " and TCD = " + TCD.Text, "")
 
         ' Data_Set runs after every ReadOnly and Visible setting above and before the focus
         ' search, so the search sees whatever state Data_Set leaves behind. If Data_Set were moved

@@ -1841,7 +1841,7 @@ Partial Public Class J07011F画
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
             ' The "000" pattern pads in the same way as "d3" in gchkkey, so insurer 45 gives "HCD
             ' = 045". It never truncates, so a four-digit number is written in full.
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " + HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " + HCD.Text + " and TCD = " + TCD.Text, "")
 
             ' Data_Set is called after every lock, hide and label above and before the focus pass.
             ' Because the focus pass comes last, it sees the control states as they stand after

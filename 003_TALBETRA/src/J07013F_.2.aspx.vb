@@ -1488,7 +1488,7 @@ Partial Public Class J07013F画
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
             ' The insurer filter follows the same pattern with three digits. Insurer 12 gives HCD
             ' "012" and the filter "HCD = 012", which matches the "d3" segment of the check key.
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
             ' Data_Set is called only on the first load. Figures a user types before a postback
             ' are therefore not reloaded over by this call. It runs after the boxes are locked and
             ' hidden and before the focus search below. Any Visible or ReadOnly change it makes is

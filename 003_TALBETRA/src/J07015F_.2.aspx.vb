@@ -1354,7 +1354,7 @@ Partial Public Class J07015F画
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
             ' The filter is built from HCD.Text, so HCD must be filled first. With insurer 42, the
             ' filter text reads "HCD = 042". Changing the format of HCD changes this filter too.
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
 
             ' DATA_Set runs only after TCD and HCD hold their padded codes. It also runs after
             ' every box has its read-only and visibility settings. It comes before the focus

@@ -595,7 +595,7 @@ Partial Public Class J07016F画
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
             ' The insurer works the same way as the prefecture: insurer 12 gives "012" and the
             ' condition "HCD = 012", which matches the three-digit insurer part of gchkkey.
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
 
             ' Data_Set runs after all the read-only, visibility and label settings and after TCD
             ' and HCD are filled. It runs before the initial focus is chosen.

@@ -1583,7 +1583,7 @@ Partial Public Class J070211FZ画
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
             ' As with the prefecture lookup, the condition reads HCD.Text, so HCD has to be set
             ' first.
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
 
             ' Data_Set runs after the titles and the prefecture and insurer lookups, and before
             ' the focus search. Any visibility or read-only change it makes therefore decides

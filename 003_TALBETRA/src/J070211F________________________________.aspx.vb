@@ -1350,7 +1350,7 @@ Partial Public Class J070211F画
 
             ' Like the prefecture lookup, this reads the padded HCD.Text, so it must follow the
             ' HCD assignment. With insurer 5 the condition reads "HCD = 005".
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
 
             ' Data_Set runs after the code and name labels are filled and before the focus search.
             ' Any box it shows, hides or locks is therefore taken into account when the first

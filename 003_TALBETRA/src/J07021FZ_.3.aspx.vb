@@ -1657,7 +1657,7 @@ Partial Public Class J07021FZ画
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
             ' The insurer lookup works the same way: 5 becomes "005" and the filter reads HCD =
             ' 005.
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
 
             'データセット
             Call Data_Set()

@@ -1046,7 +1046,7 @@ Partial Public Class J070221F画
             ' "HCD = 045". Both values come from numbers formatted here, so the condition text
             ' contains only digits.
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")          '保険者名
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
 
             ' Runs after every ReadOnly and Visible setting above and before the focus search. The
             ' search then works from the final state of the boxes.

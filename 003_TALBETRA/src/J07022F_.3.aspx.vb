@@ -1183,7 +1183,7 @@ Partial Public Class J07022F画
             '保険者コード
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
             '保険者名称
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
 
             ' The focus search below reads Visible and ReadOnly. It must therefore stay after
             ' every step that sets them, including this data load and the insurer-range block

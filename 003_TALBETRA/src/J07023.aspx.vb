@@ -280,7 +280,7 @@ Partial Public Class J07023画
             ' gives "TCD = 01" and insurer 5 gives "HCD = 005".
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
             TNM.Text = cm.Refer("都道府県ﾏｽﾀ", "TNM", "TCD = " & TCD.Text, "")
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
 
             ' Both heading calls take the fiscal-year date as yyyyMMdd, e.g. 20240401. NENDO is
             ' filled but hidden, so only 見出し shows the year on screen.

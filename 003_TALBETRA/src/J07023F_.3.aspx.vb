@@ -747,7 +747,7 @@ Partial Public Class J07023F画
             ' HCD works the same way: insurer 5 is shown as "005" and the filter reads "HCD =
             ' 005". A number with more digits than the pattern is shown in full.
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")   '保険者番号
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
 
             'Excelデータ埋め込み
             Call Data_Set()

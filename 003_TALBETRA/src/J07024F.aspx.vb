@@ -1011,7 +1011,7 @@ Partial Public Class J07024F画
             TNM.Text = cm.Refer("都道府県ﾏｽﾀ", "TNM", "TCD = " & TCD.Text, "")
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
             ' HCD.Text is set first for the same reason. Insurer 12 gives "HCD = 012".
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
 
             ' Data_Set runs after every ReadOnly and Visible setting above, so any change it makes
             ' to those properties takes effect. It runs before the focus search, so the search

@@ -281,7 +281,7 @@ Partial Public Class J07024画
             ' The condition is built by joining text. The padded code gives "TCD = 05", and the
             ' insurer line below gives "HCD = 007".
             TNM.Text = cm.Refer("都道府県ﾏｽﾀ", "TNM", "TCD = " & TCD.Text, "")
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
             NENDO.Text = cm.GetWareki(gﾈﾝﾄﾞ.ToString("yyyyMMdd")) & "年度"
             ' NENDO keeps the era-year text while hidden. The visible year appears in the page
             ' heading below.

@@ -993,7 +993,7 @@ Partial Public Class J07025F画
             ' HCD.Text must be set before the HNM lookup, which builds its condition from it.
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
             ' The condition is "HCD = " followed by the padded code, for example "HCD = 005".
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
 
             'データセット
             Data_Set()

@@ -273,7 +273,7 @@ Partial Public Class J07025画
 
             ' The code text goes into the condition unquoted, so it is compared as a number.
             Me.TNM.Text = cm.Refer("都道府県ﾏｽﾀ", "TNM", "TCD = " & Me.TCD.Text, "")
-            Me.HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & Me.HCD.Text, "")
+            Me.HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & Me.HCD.Text & " and TCD = " & Me.TCD.Text, "")
 
             Me.NENDO.Text = cm.GetWareki(gﾈﾝﾄﾞ.ToString("yyyyMMdd")) & "年度"
             ' The fiscal-year label is computed but kept hidden; the visible year appears in the

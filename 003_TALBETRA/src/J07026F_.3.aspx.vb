@@ -995,7 +995,7 @@ Partial Public Class J07026F画
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
             ' This works like the prefecture lookup but with a three-digit pad; for example,
             ' insurer 12 gives "HCD = 012".
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
 
             'テーブルのデータをコントロールにセット 
             Call Data_Set()

@@ -1135,7 +1135,7 @@ Partial Public Class J070321F画
             ' a minus sign for a negative number).
             TNM.Text = cm.Refer("都道府県ﾏｽﾀ", "TNM", "TCD = " & TCD.Text, "")
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
 
             ' This runs after the read-only, visibility and heading setup. The focus search below
             ' runs after it, so it sees any Visible or ReadOnly change made in Data_Set.

@@ -1012,7 +1012,7 @@ Partial Public Class J07032F画
             ' The "000" format gives the same three-digit padding as "d3" in gchkkey. Insurer 45
             ' becomes "045", and the filter is "HCD = 045".
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
 
             ' Data_Set runs after every ReadOnly and Visible setting above and before the focus
             ' search below. Any change it makes to those properties therefore decides which box

@@ -272,7 +272,7 @@ Partial Public Class J07032画
             ' The codes are Integers formatted with "00" and "000", so prefecture 7 gives the
             ' filter "TCD = 07" and insurer 12 gives "HCD = 012".
             TNM.Text = cm.Refer("都道府県ﾏｽﾀ", "TNM", "TCD = " & TCD.Text, "")
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
 
 
             ' NENDO gets its text but is hidden. Only 見出し shows the fiscal year on the page.

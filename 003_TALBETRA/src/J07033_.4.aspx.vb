@@ -277,7 +277,7 @@ Partial Public Class J07033画
             TNM.Text = cm.Refer("都道府県ﾏｽﾀ", "TNM", "TCD = " & TCD.Text, "")
             ' Both name lookups use the padded label text set just above, so the labels must be
             ' filled before these calls.
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
 
 
             '西暦→和暦に変換して出力

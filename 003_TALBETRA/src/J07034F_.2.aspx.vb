@@ -971,7 +971,7 @@ Partial Public Class J07034F画
             ' This matches the "d3" padding in the check key.
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
             ' The lookup condition is built as text in the same way, for example "HCD = 005".
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
             ' Data_Set runs after every ReadOnly and Visible setting above and before the focus
             ' search. The search therefore sees whatever state Data_Set leaves behind.
             Data_Set()

@@ -968,7 +968,7 @@ Partial Public Class J07035F画
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
             ' Same order as the prefecture lookup: HCD.Text is set first and padded to three
             ' digits, so insurer 7 gives the condition "HCD = 007".
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
             ' Runs only on the first request. It runs after the heading, prefecture and insurer
             ' fields are filled and every box has been made read-only or hidden. Postbacks do not
             ' call it from here.

@@ -259,7 +259,7 @@ Partial Public Class J07035画
             ' The last argument is passed as an empty string. How Refer treats a missing master
             ' row depends on ClsCommon.
             TNM.Text = cm.Refer("都道府県ﾏｽﾀ", "TNM", "TCD = " & TCD.Text, "")
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
 
             ' The Japanese-era year label is kept on the server only. Visible = False stops it
             ' from being rendered.

@@ -979,7 +979,7 @@ Partial Public Class J07036F画
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
             ' The insurer lookup works the same way: insurer 5 gives "HCD = 005", built from
             ' HCD.Text set on the line above.
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
 
             'データ設定へ
             Data_Set()

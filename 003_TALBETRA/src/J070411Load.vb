@@ -964,7 +964,7 @@ Partial Public Class J070411F画
             ' "TCD = 07". HNM below is found the same way from HCD.
             TNM.Text = cm.Refer("都道府県ﾏｽﾀ", "TNM", "TCD = " & TCD.Text, "")
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
 
             ' Data_Set runs after the locks, titles and master lookups, so none of those steps
             ' overwrite what it writes. It also runs before the focus search, so any Visible or

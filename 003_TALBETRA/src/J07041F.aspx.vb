@@ -1023,7 +1023,7 @@ Partial Public Class J07041F画
             ' The insurer number is padded to three digits, for example 12 gives "012", and the
             ' HCD filter is built the same way as the TCD filter.
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
 
             ' Data_Set runs after all the locking, hiding and heading work above and before the
             ' focus search below. Any field state it changes is therefore what the focus search

@@ -986,7 +986,7 @@ Partial Public Class J07043F画
             ' Three-digit padding turns insurer 5 into "005", so the lookup condition reads "HCD =
             ' 005".
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
 
             ' The focus search below runs after Data_Set, so it sees Visible and ReadOnly as
             ' Data_Set leaves them. Moving it above this call would base the focus only on the

@@ -978,7 +978,7 @@ Partial Public Class J07046F画
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
             ' The insurer lookup is built the same way from HCD.Text. For example, insurer 7 gives
             ' "HCD = 007".
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
 
             ' Data_Set runs after the header fields, locks and hiding are set, and before the
             ' focus search. The search therefore sees whatever Visible and ReadOnly state exists

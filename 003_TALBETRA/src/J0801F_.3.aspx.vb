@@ -866,7 +866,7 @@ Partial Public Class J0801F画
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
             ' This follows the same pattern as the prefecture lookup. Insurer 12 is written as
             ' "012" and gives "HCD = 012", so HCD must be set first.
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " + HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " + HCD.Text + " and TCD = " + TCD.Text, "")
             ' This is called after the header and code fields are filled and before the focus
             ' search, so the search sees the controls as Data_Set leaves them.
             Call Data_Set()

@@ -283,7 +283,7 @@ Partial Public Class J0801画
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
             ' Insurer code is padded to three digits for display and used as a number in the
             ' condition, e.g. "HCD = 012".
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
 
             'データセット
             Call Data_Set()

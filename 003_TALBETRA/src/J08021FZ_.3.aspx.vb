@@ -837,7 +837,7 @@ Partial Public Class J08021FZ画
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
             ' The insurer condition uses the padded text in the same way, so insurer 45 gives "HCD
             ' = 045".
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
 
             ' Data_Set runs after every box above has been locked or hidden and after the
             ' prefecture and insurer codes are filled in. Anything it changes on those controls

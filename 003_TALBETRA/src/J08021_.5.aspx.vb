@@ -278,7 +278,7 @@ Partial Public Class J08021画
             '保険者
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
             ' Same pattern as the prefecture: insurer 5 gives the condition "HCD = 005".
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
 
             ' Figures are loaded before the focus search, so the search sees the final state of
             ' the boxes.

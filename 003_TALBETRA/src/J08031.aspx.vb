@@ -306,7 +306,7 @@ Partial Public Class J08031画
             ' The number is padded to three digits, for example 5 becomes "005". The same text is
             ' used in the insurer master lookup filter.
             Me.HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-            Me.HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " + Me.HCD.Text, "") '24追加
+            Me.HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " + Me.HCD.Text + " and TCD = " + Me.TCD.Text, "") '24追加
 
             'データセット
             Call Data_Set()

@@ -787,7 +787,7 @@ Partial Public Class J08031F画
             ' The insurer follows the same pattern: "000" turns 5 into "005" before it goes into
             ' the filter. Both name lookups run on the first request only; on postback TNM and HNM
             ' keep their earlier text.
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
 
             ' Data_Set runs after all the ReadOnly and Visible defaults above. Anything it changes
             ' on these controls therefore overrides them, and the focus search below sees its

@@ -819,7 +819,7 @@ Partial Public Class J08032F画
             ' The insurer code is handled the same way: insurer 5 shows as "005" and is looked up
             ' with "HCD = 005". A number over 999 is not cut off but printed in full.
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
 
             'データセット
             Data_Set()

@@ -816,7 +816,7 @@ Partial Public Class J0804F画
             ' HCD must be filled before the lookup on the next line. Insurer 7 gives "007" and the
             ' condition "HCD = 007".
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " + HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " + HCD.Text + " and TCD = " + TCD.Text, "")
 
             ' Runs after all field states, handlers and headings are set. Anything it changes on
             ' those controls therefore wins over the defaults above.

@@ -276,7 +276,7 @@ Partial Public Class J0804画
             '保険者名は、保険者マスタから取得
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
             '保険者の名称は、保険者マスタから取得
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
 
             ' Loaded after the ReadOnly flags are set and before the focus search below, which
             ' depends on those flags.

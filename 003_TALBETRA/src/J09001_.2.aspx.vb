@@ -184,7 +184,7 @@ Partial Public Class J09001画
             TNM.Text = cm.Refer("都道府県ﾏｽﾀ", "TNM", "TCD = " & TCD.Text, "")
 
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
 
             Dim strFormatArray As String() = {"{0}年 3月( 4月)～ ", "{0}年 2月( 3月)実績"}
             Dim labels = cm.CreateItemStringWithPeriod(strFormatArray, gﾈﾝﾄﾞ.ToString("yyyyMMdd"), 1)

@@ -389,7 +389,7 @@ Partial Public Class J090111画
             TNM.Text = cm.Refer("都道府県ﾏｽﾀ", "TNM", "TCD = " & TCD.Text, "")
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
             ' Same lookup pattern as the prefecture name, using the three-digit insurer code.
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
 
             ' This runs after TCD and HCD are filled. On failure, Data_Set shows a message box and
             ' returns False, and the page still renders.

@@ -208,7 +208,7 @@ Partial Public Class J090122画
             Me.TCD.Text = Me.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString("00")
             Me.TNM.Text = cm.Refer("都道府県ﾏｽﾀ", "TNM", "TCD = " & Me.TCD.Text, "")
             Me.HCD.Text = Me.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-            Me.HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & Me.HCD.Text, "")
+            Me.HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & Me.HCD.Text & " and TCD = " & Me.TCD.Text, "")
 
             ' Data_Set must run before the focus search, so that the search sees the loaded state
             ' of the fields.

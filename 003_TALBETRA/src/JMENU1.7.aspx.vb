@@ -20,7 +20,7 @@ Partial Public Class JMENU1
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
             ' The padded text is joined straight into the condition, so for insurer 5 the
             ' condition string reads "HCD = 005".
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, "")
         End If
 
         ' With 複保 checked, none of the 有無 controls below are made visible, whatever the insurer

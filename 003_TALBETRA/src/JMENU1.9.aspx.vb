@@ -55,7 +55,7 @@ Partial Public Class JMENU1
         ' Reformat to three digits, for example 5 becomes "005". Refer below uses this padded text
         ' in its condition.
         HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-        HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text)
+        HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ)
         ' Refresh the data and status display, then the button state, because all of them depend
         ' on the insurer just chosen.
         Prs_有無Set()

@@ -60,7 +60,7 @@ Partial Public Class JMENU1_K711
 
                 '保険者番号
                 HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-                HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+                HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
 
                 状況1.ReadOnly = True
                 状況2.ReadOnly = True

@@ -23,7 +23,7 @@ Partial Public Class JMENU1_K711
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
             ' The filter is built as the text "HCD = 005", so the lookup depends on HCD holding
             ' only digits.
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, "")
         End If
 
         ' The range is inclusive at both ends, from StHcd組 to 887. Outside it, or when 複保 is
@@ -411,7 +411,7 @@ Partial Public Class JMENU1_K711
         Session("Param") = pm
         ' Shown again as three digits, e.g. "7" becomes "007", before the name lookup uses it.
         HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-        HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+        HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, "")
 
         ' Prs_ボタンCtrl reads g有無f2 and g有無f3 and the insurer number, so it runs last, after the
         ' number has changed.

@@ -84,7 +84,7 @@ Partial Public Class JMENU1_K721
                 ' Padded to three digits, e.g. 7 becomes "007", and also used unquoted in the
                 ' lookup condition.
                 HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-                HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+                HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
 
                 状況1.ReadOnly = True
                 状況2.ReadOnly = True

@@ -23,7 +23,7 @@ Partial Public Class JMENU1_K721
         HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
         ' The lookup filter is built from the padded text, e.g. "HCD = 007". The name box takes
         ' whatever Refer returns for that number.
-        HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " + HCD.Text, "")
+        HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " + HCD.Text & " and TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, "")
         ' These refreshes come after the new number is stored, so they work on the insurer just
         ' entered.
         Prs_有無Set()

@@ -88,7 +88,7 @@ Partial Public Class JMENU1_K722
                 TNM.Text = cm.Refer("都道府県ﾏｽﾀ", "TNM", "TCD = " + TCD.Text, "")
                 ' Padded to three digits, so 5 becomes "005".
                 HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-                HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " + HCD.Text, "")
+                HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " + HCD.Text + " and TCD = " + TCD.Text, "")
 
                 状況1.ReadOnly = True           '//通常はプロテクト
                 状況2.ReadOnly = True           '//通常はプロテクト

@@ -21,7 +21,7 @@ Partial Public Class JMENU1_K722
         ' method after Prs_ボタンCtrlFk has cleared HCD brings the single insurer back.
         If HCD.Text = "" Then
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, "")
         End If
 
         If 複保.Checked = True Then
@@ -670,7 +670,7 @@ Partial Public Class JMENU1_K722
         Session("Param") = pm
 
         HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-        HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+        HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, "")
 
         ' Prs_ボタンCtrl runs last so that it works from whatever Prs_有無Set and Prs_状況Set have just
         ' set up for the new insurer.

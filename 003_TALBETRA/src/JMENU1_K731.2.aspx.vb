@@ -65,7 +65,7 @@ Partial Public Class JMENU1_K731
                 ' Padded to three digits, so 12 becomes "012". The HCD condition on the next line
                 ' uses this text.
                 HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-                HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+                HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
 
                 状況1.ReadOnly = True
                 状況2.ReadOnly = True

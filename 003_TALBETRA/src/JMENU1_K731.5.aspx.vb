@@ -20,7 +20,7 @@ Partial Public Class JMENU1_K731
         If HCD.Text = "" Then
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
             ' The lookup condition is built as text from the padded value, e.g. HCD = 007.
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " + HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " + HCD.Text & " and TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, "")
         End If
 
         '##################################################################################
@@ -664,7 +664,7 @@ Partial Public Class JMENU1_K731
         ' Reformats to three digits, e.g. 45 becomes 045, before the name lookup builds its
         ' condition from HCD.Text.
         HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-        HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " + HCD.Text, "")
+        HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " + HCD.Text & " and TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, "")
         ' Order matters: Prs_ボタンCtrl runs last so it works from whatever Prs_有無Set and Prs_状況Set
         ' set for the new insurer.
         Prs_有無Set()

@@ -18,7 +18,7 @@ Partial Public Class JMENU1_K732
             ' An empty HCD is filled from gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ as three digits, e.g. 12 becomes "012". HNM
             ' is then looked up from 保険者マスタ.
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, "")
         End If
 
 
@@ -426,7 +426,7 @@ Partial Public Class JMENU1_K732
         ' The number is reformatted to three digits, e.g. 7 becomes "007". The name lookup then
         ' uses this form.
         HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-        HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+        HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, "")
         ' Button control runs last, after the other refreshes for the new insurer.
         Prs_有無Set()
         Prs_状況Set()

@@ -18,7 +18,7 @@ Partial Public Class JMENU1_K741
             ' A blank HCD is filled from the current insurer number padded to three digits, e.g. 5
             ' gives 005, and that text is used in the HCD condition of the name lookup.
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, "")
         End If
 
         ' The insurer range is inclusive at both ends, StHcd組 to 887. When 複保 is checked the
@@ -625,7 +625,7 @@ Partial Public Class JMENU1_K741
 
         ' The number is padded back to three digits, e.g. a typed 7 becomes 007.
         HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-        HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+        HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, "")
         Prs_有無Set()
         Prs_状況Set()
 

@@ -30,7 +30,7 @@ Partial Public Class JMENU2
             ' The padded text goes straight into the condition passed to cm.Refer. HNM is looked
             ' up only when HCD was empty, so a code already in HCD keeps whatever HNM already
             ' shows.
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, "")
         End If
 
         ' With 複保 checked, only Prs_ボタンCtrlFk runs. None of the steps below apply on that path,
@@ -48,7 +48,7 @@ Partial Public Class JMENU2
             'ﾎｹﾝｼｬﾊﾞﾝｺﾞｳ認識時は値を取得　2014/03/24
             If HCD.Text = "" Then
                 HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-                HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+                HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, "")
             End If
             If 複保.Checked = False Then
                 ' The 有無 indicators depend only on the code range, not on the processing mode or

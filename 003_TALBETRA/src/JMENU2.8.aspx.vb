@@ -48,7 +48,7 @@ Partial Public Class JMENU2
         ' The box is normalised to three digits, for example 5 shows as "005". The master lookup
         ' below uses this padded text.
         HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-        HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " + HCD.Text, "")
+        HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " + HCD.Text & " and TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, "")
 
         ' Presence, status and buttons are refreshed in this order, so the button state reflects
         ' the new insurer's data.

@@ -84,7 +84,7 @@ Partial Public Class JMENU2_K711
                 ' Padded to three digits, so 7 becomes "007"; this padded text is also what goes
                 ' into the lookup condition.
                 HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-                HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")   '--- 2015/04/08
+                HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")   '--- 2015/04/08
                 '
                 状況1.ReadOnly = True
                 状況2.ReadOnly = True

@@ -215,7 +215,7 @@ Partial Public Class JMENU2_K711
         ' The number is shown zero-padded to three digits, for example 7 becomes "007". The padded
         ' text is then used in the master lookup.
         HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-        HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "") '保険者マスタ 
+        HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, "") '保険者マスタ 
         ' Flags and status are loaded for the new insurer before the buttons are refreshed from
         ' them.
         Call Prs_有無Set()

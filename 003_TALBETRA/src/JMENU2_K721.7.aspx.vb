@@ -22,7 +22,7 @@ Partial Public Class JMENU2_K721
             ' "005", and look up its name.
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
             ' The condition text is built from the padded string, e.g. "HCD = 005".
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " + HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " + HCD.Text & " and TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, "")
         End If
 
         ' In multi-insurer mode the rest of this method is skipped, including the caption choice
@@ -43,7 +43,7 @@ Partial Public Class JMENU2_K721
         '☆保険者名　　：保険者名のｾｯﾄ
         If HCD.Text = "" Then
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " + HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " + HCD.Text & " and TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, "")
         End If
 
         ' The 有無 controls are made visible only for insurer numbers from StHcd組 to 887 inclusive.

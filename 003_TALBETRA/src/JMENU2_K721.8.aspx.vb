@@ -29,7 +29,7 @@ Partial Public Class JMENU2_K721
         ' Pads to three digits, so 7 becomes "007". The name lookup below uses this padded text.
         HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
 
-        HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+        HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, "")
 
         Prs_有無Set()
         Prs_状況Set()

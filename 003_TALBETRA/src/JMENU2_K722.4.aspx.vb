@@ -377,7 +377,7 @@ Partial Public Class JMENU2_K722
         ' up in 保険者マスタ by that code.
         If HCD.Text = "" Then
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, "")
         End If
 
         ' In multiple-insurer mode the rest of this method is skipped. 一括処理, 事業名設定 and the button
@@ -392,7 +392,7 @@ Partial Public Class JMENU2_K722
             複数保険者設定.ForeColor = Color.Gray
             If HCD.Text = "" Then
                 HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-                HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+                HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, "")
             End If
 
             If 複保.Checked = False Then

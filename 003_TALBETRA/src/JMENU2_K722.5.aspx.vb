@@ -276,7 +276,7 @@ Partial Public Class JMENU2_K722
         ' The number is shown zero-padded to three digits. For example, input 7 is displayed as
         ' 007 and used in the lookup filter as HCD = 007.
         HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-        HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+        HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, "")
 
         ' Presence flags and status are refreshed for the new insurer before the buttons are
         ' rebuilt.

@@ -321,7 +321,7 @@ Partial Public Class JMENU2_K731
             ' The insurer code defaults to the global number padded to three digits, e.g. 5 →
             ' "005". The name is looked up from 保険者マスタ.
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, "")
         End If
         ' With multiple insurers, all further control is left to Prs_ボタンCtrlFk. This must come
         ' after the HCD default above so that path still gets a code.
@@ -337,7 +337,7 @@ Partial Public Class JMENU2_K731
         ' filled above.
         If HCD.Text = "" Then
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, "")
         End If
         ' 複保 is always False here because of the exit above. The insurer range is inclusive at
         ' both ends, from StHcd組 to 887.

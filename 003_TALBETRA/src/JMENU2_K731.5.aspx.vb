@@ -303,7 +303,7 @@ Partial Public Class JMENU2_K731
 
         ' The name lookup, status and button state are recalculated only after the new number is
         ' stored on the page, in pm and in the session.
-        HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+        HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, "")
         Prs_有無Set()
         Prs_状況Set()
         Prs_ボタンCtrl()

@@ -321,7 +321,7 @@ Partial Public Class JMENU2_K732
         ' below uses this padded text.
         HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
 
-        HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+        HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, "")
 
         ' Flags and status are refreshed for the new insurer before the buttons are reset.
         Prs_有無Set()

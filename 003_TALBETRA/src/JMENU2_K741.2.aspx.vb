@@ -71,7 +71,7 @@ Partial Public Class JMENU2_K741
                 TCD.Text = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString("00")
                 TNM.Text = cm.Refer("都道府県ﾏｽﾀ", "TNM", "TCD = " & TCD.Text)                         '都道府県ﾏｽﾀから該当する都道府県名を取得する
                 HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-                HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text)                             '保険者マスタから該当する保険者名を取得する
+                HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text)                             '保険者マスタから該当する保険者名を取得する
                 状況1.ReadOnly = True
                 状況2.ReadOnly = True
                 状況3.ReadOnly = True

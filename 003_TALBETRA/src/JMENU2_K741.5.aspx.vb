@@ -310,7 +310,7 @@ Partial Public Class JMENU2_K741
 
         ' The name lookup puts the padded text into the filter as a numeric literal, e.g. "HCD =
         ' 007".
-        HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+        HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, "")
 
         ' Flags, status and buttons are reloaded in this order so the button state is computed for
         ' the new insurer.

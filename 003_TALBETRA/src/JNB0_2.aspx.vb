@@ -141,7 +141,7 @@ Public Class JNB0画2
             TNM.Text = cm.Refer("都道府県ﾏｽﾀ", "TNM", "TCD = " & TCD.Text, "")
             ' Example: insurer 17 is shown as "017".
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
             Data_Set()
             ' Focuses the first visible, editable TextBox among the direct children of each
             ' top-level control. TextBoxes nested deeper are not scanned.

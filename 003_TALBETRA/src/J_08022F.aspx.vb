@@ -801,7 +801,7 @@ Partial Public Class J08022F画
             ' "000" pads to three digits, e.g. 5 gives "005", which makes the lookup condition
             ' "HCD = 005".
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " + HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " + HCD.Text + " and TCD = " + TCD.Text, "")
             ''' データ設定処理
             Data_Set()
             ''' 初期フォーカス設定

@@ -360,7 +360,7 @@ Partial Public Class TALRORA11画
             TCD.Text = CStr(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString("00"))
             TNM.Text = cm.Refer("都道府県ﾏｽﾀ", "TNM", "TCD = " & TCD.Text, "")
             HCD.Text = CStr(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000"))
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text & " and TCD = " & TCD.Text, "")
 
             ' Labels are filled first. If Data_Set fails it shows a message and loading continues
             ' with the boxes as rendered.
