@@ -371,7 +371,7 @@ Partial Public Class GFDMENU1
             If Me.種別2.Checked = True Then
                 For cp = 0 To fpdg.SRTWK.GetLength(0) - 1
                     If clsCom.Exist(1, fpdg.SRTWK(cp, 3), "保険者マスタ", "OLDHCD", "OLDKBN=1 AND TCD=" & TWK_TCD) = True Then
-                        fpdg.SRTWK(cp, 3) = clsCom.Refer2("保険者マスタ", "HCD", "OLDKBN=1 AND OLDHCD=" & fpdg.SRTWK(cp, 3), "").ToString("000")
+                        fpdg.SRTWK(cp, 3) = clsCom.Refer2("保険者マスタ", "HCD", "OLDKBN=1 AND OLDHCD=" & fpdg.SRTWK(cp, 3) & " AND TCD=" & TWK_TCD, "").ToString("000")
                     End If
                 Next
             End If

@@ -194,7 +194,7 @@ L_0130:
                 For ub = 0 To MyDb.SRTWK.GetLength(0) - 1
 
                     If Cm.Exist(1, MyDb.SRTWK(ub, 3), "保険者マスタ", "OLDHCD", "OLDKBN=1 AND TCD=" & ws_TCD9) = True Then
-                        MyDb.SRTWK(ub, 3) = Cm.Refer2("保険者マスタ", "HCD", "OLDKBN=1 AND OLDHCD=" & MyDb.SRTWK(ub, 3), "").ToString("000")
+                        MyDb.SRTWK(ub, 3) = Cm.Refer2("保険者マスタ", "HCD", "OLDKBN=1 AND OLDHCD=" & MyDb.SRTWK(ub, 3) & " AND TCD=" & ws_TCD9, "").ToString("000")
                     End If
                 Next ub
             End If

@@ -21,7 +21,7 @@ Partial Public Class FPDCLASSjH30
                 JISK042W1(1, i) = JISK042W1(1, i) '都道府県番号
                 ' The old number is searched as an integer, so "012" is looked up as 12. The new
                 ' code is padded to three digits: an HCD of 7 becomes "007".
-                JISK042W1(2, i) = If(Exist(1, 旧保険者番号, "保険者マスタ", "OLDHCD", "OLDKBN=1 " + " and " + " TCD=" + JISK042W1(1, i)), Val(Refer("保険者マスタ", "HCD", "OLDKBN=1 AND OLDHCD=" & 旧保険者番号)).ToString("000"), JISK042W1(2, i)) '保険者番号
+                JISK042W1(2, i) = If(Exist(1, 旧保険者番号, "保険者マスタ", "OLDHCD", "OLDKBN=1 " + " and " + " TCD=" + JISK042W1(1, i)), Val(Refer("保険者マスタ", "HCD", "OLDKBN=1 AND OLDHCD=" & 旧保険者番号 & " and TCD=" & JISK042W1(1, i))).ToString("000"), JISK042W1(2, i)) '保険者番号
                 JISK042W1(3, i) = JISK042W1(3, i) '連番
                 JISK042W1(4, i) = JISK042W1(4, i) '共助区分コード
                 JISK042W1(5, i) = JISK042W1(5, i) '共助件数
@@ -46,7 +46,7 @@ Partial Public Class FPDCLASSjH30
                 旧保険者番号 = Integer.Parse(JISK042BW1(2, i))
                 JISK042BW1(0, i) = JISK042BW1(0, i) '年度
                 JISK042BW1(1, i) = JISK042BW1(1, i) '都道府県番号
-                JISK042BW1(2, i) = If(Exist(1, 旧保険者番号, "保険者マスタ", "OLDHCD", "OLDKBN=1 " + " and " + " TCD=" + JISK042BW1(1, i)), Val(Refer("保険者マスタ", "HCD", "OLDKBN=1 AND OLDHCD=" & 旧保険者番号)).ToString("000"), JISK042BW1(2, i)) '保険者番号
+                JISK042BW1(2, i) = If(Exist(1, 旧保険者番号, "保険者マスタ", "OLDHCD", "OLDKBN=1 " + " and " + " TCD=" + JISK042BW1(1, i)), Val(Refer("保険者マスタ", "HCD", "OLDKBN=1 AND OLDHCD=" & 旧保険者番号 & " and TCD=" & JISK042BW1(1, i))).ToString("000"), JISK042BW1(2, i)) '保険者番号
                 JISK042BW1(3, i) = JISK042BW1(3, i) '連番
                 JISK042BW1(4, i) = JISK042BW1(4, i) '共助区分コード
                 JISK042BW1(5, i) = JISK042BW1(5, i) '共助件数
@@ -72,7 +72,7 @@ Partial Public Class FPDCLASSjH30
 
                 JISY01W1(0, i) = JISY01W1(0, i) '0年度　
                 JISY01W1(1, i) = JISY01W1(1, i) '1都道府県番号
-                JISY01W1(2, i) = If(Exist(1, 旧保険者番号, "保険者マスタ", "OLDHCD", "OLDKBN=1 " + " and " + " TCD=" + JISY01W1(1, i)), Val(Refer("保険者マスタ", "HCD", "OLDKBN=1 AND OLDHCD=" & 旧保険者番号)).ToString("000"), JISY01W1(2, i)) '2保険者番号
+                JISY01W1(2, i) = If(Exist(1, 旧保険者番号, "保険者マスタ", "OLDHCD", "OLDKBN=1 " + " and " + " TCD=" + JISY01W1(1, i)), Val(Refer("保険者マスタ", "HCD", "OLDKBN=1 AND OLDHCD=" & 旧保険者番号 & " and TCD=" & JISY01W1(1, i))).ToString("000"), JISY01W1(2, i)) '2保険者番号
                 JISY01W1(3, i) = JISY01W1(3, i) '3連番
                 JISY01W1(4, i) = JISY01W1(4, i) '4保健事業コード
                 JISY01W1(5, i) = JISY01W1(5, i) '5実施状況
@@ -97,7 +97,7 @@ Partial Public Class FPDCLASSjH30
 
                 JISY05W1(0, i) = JISY05W1(0, i) '0年度　
                 JISY05W1(1, i) = JISY05W1(1, i) '1都道府県番号
-                JISY05W1(2, i) = If(Exist(1, 旧保険者番号, "保険者マスタ", "OLDHCD", "OLDKBN=1 " + " and " + " TCD=" + JISY05W1(1, i)), Val(Refer("保険者マスタ", "HCD", "OLDKBN=1 AND OLDHCD=" & 旧保険者番号)).ToString("000"), JISY05W1(2, i)) '2保険者番号
+                JISY05W1(2, i) = If(Exist(1, 旧保険者番号, "保険者マスタ", "OLDHCD", "OLDKBN=1 " + " and " + " TCD=" + JISY05W1(1, i)), Val(Refer("保険者マスタ", "HCD", "OLDKBN=1 AND OLDHCD=" & 旧保険者番号 & " and TCD=" & JISY05W1(1, i))).ToString("000"), JISY05W1(2, i)) '2保険者番号
                 JISY05W1(3, i) = JISY05W1(3, i) '3連番
                 JISY05W1(4, i) = JISY05W1(4, i) '4保健事業コード
                 JISY05W1(5, i) = JISY05W1(5, i) '5実施状況
@@ -122,7 +122,7 @@ Partial Public Class FPDCLASSjH30
 
                 JISY05W2(0, i) = JISY05W2(0, i) '0年度　
                 JISY05W2(1, i) = JISY05W2(1, i) '1都道府県番号
-                JISY05W2(2, i) = If(Exist(1, 旧保険者番号, "保険者マスタ", "OLDHCD", "OLDKBN=1 " + " and " + " TCD=" + JISY05W2(1, i)), Val(Refer("保険者マスタ", "HCD", "OLDKBN=1 AND OLDHCD=" & 旧保険者番号)).ToString("000"), JISY05W2(2, i)) '2保険者番号
+                JISY05W2(2, i) = If(Exist(1, 旧保険者番号, "保険者マスタ", "OLDHCD", "OLDKBN=1 " + " and " + " TCD=" + JISY05W2(1, i)), Val(Refer("保険者マスタ", "HCD", "OLDKBN=1 AND OLDHCD=" & 旧保険者番号 & " and TCD=" & JISY05W2(1, i))).ToString("000"), JISY05W2(2, i)) '2保険者番号
                 JISY05W2(3, i) = JISY05W2(3, i) '3連番
                 JISY05W2(4, i) = JISY05W2(4, i) '4保健事業コード
                 JISY05W2(5, i) = JISY05W2(5, i) '5実施状況
@@ -147,7 +147,7 @@ Partial Public Class FPDCLASSjH30
 
                 JISY05W3(0, i) = JISY05W3(0, i) '0年度　
                 JISY05W3(1, i) = JISY05W3(1, i) '1都道府県番号
-                JISY05W3(2, i) = If(Exist(1, 旧保険者番号, "保険者マスタ", "OLDHCD", "OLDKBN=1 " + " and " + " TCD=" + JISY05W3(1, i)), Val(Refer("保険者マスタ", "HCD", "OLDKBN=1 AND OLDHCD=" & 旧保険者番号)).ToString("000"), JISY05W3(2, i)) '2保険者番号
+                JISY05W3(2, i) = If(Exist(1, 旧保険者番号, "保険者マスタ", "OLDHCD", "OLDKBN=1 " + " and " + " TCD=" + JISY05W3(1, i)), Val(Refer("保険者マスタ", "HCD", "OLDKBN=1 AND OLDHCD=" & 旧保険者番号 & " and TCD=" & JISY05W3(1, i))).ToString("000"), JISY05W3(2, i)) '2保険者番号
                 JISY05W3(3, i) = JISY05W3(3, i) '3連番
                 JISY05W3(4, i) = JISY05W3(4, i) '4保健事業コード
                 JISY05W3(5, i) = JISY05W3(5, i) '5実施状況
@@ -172,7 +172,7 @@ Partial Public Class FPDCLASSjH30
 
                 JISY05W4(0, i) = JISY05W4(0, i) '0年度　
                 JISY05W4(1, i) = JISY05W4(1, i) '1都道府県番号
-                JISY05W4(2, i) = If(Exist(1, 旧保険者番号, "保険者マスタ", "OLDHCD", "OLDKBN=1 " + " and " + " TCD=" + JISY05W4(1, i)), Val(Refer("保険者マスタ", "HCD", "OLDKBN=1 AND OLDHCD=" & 旧保険者番号)).ToString("000"), JISY05W4(2, i)) '2保険者番号
+                JISY05W4(2, i) = If(Exist(1, 旧保険者番号, "保険者マスタ", "OLDHCD", "OLDKBN=1 " + " and " + " TCD=" + JISY05W4(1, i)), Val(Refer("保険者マスタ", "HCD", "OLDKBN=1 AND OLDHCD=" & 旧保険者番号 & " and TCD=" & JISY05W4(1, i))).ToString("000"), JISY05W4(2, i)) '2保険者番号
                 JISY05W4(3, i) = JISY05W4(3, i) '3連番
                 JISY05W4(4, i) = JISY05W4(4, i) '4保健事業コード
                 JISY05W4(5, i) = JISY05W4(5, i) '5実施状況
@@ -198,7 +198,7 @@ Partial Public Class FPDCLASSjH30
 
                 JISYFDW2(0, i) = JISYFDW2(0, i) '0年度　
                 JISYFDW2(1, i) = JISYFDW2(1, i) '1都道府県番号
-                JISYFDW2(2, i) = If(Exist(1, 旧保険者番号, "保険者マスタ", "OLDHCD", "OLDKBN=1 " + " and " + " TCD=" + JISYFDW2(1, i)), Val(Refer("保険者マスタ", "HCD", "OLDKBN=1 AND OLDHCD=" & 旧保険者番号)).ToString("000"), JISYFDW2(2, i)) '2保険者番号
+                JISYFDW2(2, i) = If(Exist(1, 旧保険者番号, "保険者マスタ", "OLDHCD", "OLDKBN=1 " + " and " + " TCD=" + JISYFDW2(1, i)), Val(Refer("保険者マスタ", "HCD", "OLDKBN=1 AND OLDHCD=" & 旧保険者番号 & " and TCD=" & JISYFDW2(1, i))).ToString("000"), JISYFDW2(2, i)) '2保険者番号
                 JISYFDW2(3, i) = JISYFDW2(3, i) '3連番
                 JISYFDW2(4, i) = JISYFDW2(4, i) '4保健事業コード
                 JISYFDW2(5, i) = JISYFDW2(5, i) '5実施状況
