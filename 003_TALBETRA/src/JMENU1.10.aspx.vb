@@ -10,18 +10,24 @@ Partial Public Class JMENU1
             '更新処理
             If gLock = 0 Then
                 mae.Open()
+                Try
                 ' The fifth argument is 0 here, while the 補助 handler passes 1 with the same source
                 ' and range.
                 mae.JIS前("JISY06", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 ' The update call takes only a flag, so year, prefecture and insurer are set on
                 ' kou before it on every use.
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J05更(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             ' Response.Redirect with one argument ends the response. When 処理2 is checked, the
             ' print, CSV and PDF branches below never run in the same request. The redirect also
@@ -54,14 +60,20 @@ Partial Public Class JMENU1
             '更新処理
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前("JISY06", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 1, Mn.複保F, 1, EdHcd市)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J05H更(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J05H画.aspx")
         End If
@@ -88,16 +100,22 @@ Partial Public Class JMENU1
             '更新処理
             If gLock = 0 Then
                 mae.Open()
+                Try
                 ' Forms 5-1 and 5-2 read the range StHcd組 to 887, whereas form 5 reads 1 to
                 ' EdHcd市.
                 mae.JIS前("JISY061", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J0501更(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J0501画.aspx")
         End If
@@ -125,14 +143,20 @@ Partial Public Class JMENU1
             '更新処理
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前("JISY061", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 1, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J0501H更(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J0501H画.aspx")
         End If
@@ -159,14 +183,20 @@ Partial Public Class JMENU1
             '更新処理
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前("JISY062", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J0502更(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J0502画.aspx")
         End If
@@ -193,14 +223,20 @@ Partial Public Class JMENU1
             '更新処理
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前("JISY062", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 1, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J0502H更(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J0502H画.aspx")
         End If
@@ -228,6 +264,7 @@ Partial Public Class JMENU1
             '更新処理
             If gLock = 0 Then
                 mae.Open()
+                Try
                 ' The source is read 60 times, with s from 1 to 60 as the fifth argument, before
                 ' the single JISY08F122 pass with 0.
                 For s = 1 To 60
@@ -235,15 +272,20 @@ Partial Public Class JMENU1
                 Next
                 ' This pass runs once, after all 60 numbered passes, with 0 as the fifth argument.
                 mae.JIS前("JISY08F122", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 ' Both update calls run, the first before the second, with the same flag.
                 kou.J07011F更1(0)
                 kou.J07011F更2(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J07011F画.aspx")
         End If
@@ -297,20 +339,26 @@ Partial Public Class JMENU1
             '更新処理
             If gLock = 0 Then
                 mae.Open()
+                Try
                 For s = 1 To 60
                     ' The same 60 passes as 様070110F, with a different source and the range 1 to
                     ' EdHcd市.
                     mae.JIS前("JISY08F121Z", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, Mn.複保F, 1, EdHcd市)
                 Next
                 mae.JIS前("JISY08F122Z", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J07011FZ更1(0)
                 kou.J07011FZ更2(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J07011FZ画.aspx")
         End If
@@ -364,14 +412,20 @@ Partial Public Class JMENU1
             '更新処理
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前("JISY081", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J07011更(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J07011画.aspx")
         End If
@@ -424,19 +478,25 @@ Partial Public Class JMENU1
             '更新処理
             If gLock = 0 Then
                 mae.Open()
+                Try
                 For s = 1 To 60
                     ' Sixty numbered passes, then one pass with 0, as for the other 附表 forms.
                     mae.JIS前("JISY08F11C", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, Mn.複保F, 1, EdHcd市)
                 Next
                 mae.JIS前("JISY08F12C", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J07013F更1(0)
                 kou.J07013F更2(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J07013F画.aspx")
         End If
@@ -489,15 +549,21 @@ Partial Public Class JMENU1
             '更新処理
             If gLock = 0 Then
                 mae.Open()
+                Try
                 ' The update reads the JISY092 source over 1 to EdHcd市.
                 mae.JIS前("JISY092", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J07013更(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J07013画.aspx")
         End If

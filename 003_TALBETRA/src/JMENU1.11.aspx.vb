@@ -18,22 +18,28 @@ Partial Public Class JMENU1
             ' opens on whatever was prepared before.
             If gLock = 0 Then
                 mae.Open()
+                Try
                 ' One JIS前 call per index from 1 to 60, then a single call with index 0 on the
                 ' companion key. Changing the bound changes how many indexed passes are prepared.
                 For I = 1 To 60
                     mae.JIS前("JISY08F11A", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, I, Mn.複保F, 1, EdHcd市)
                 Next
                 mae.JIS前("JISY08F12A", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市)
+                Finally
                 mae.Close()
+                End Try
                 ' kou is opened only after mae is closed, so the two are never open together, and
                 ' the update steps run after the preparation calls above have finished.
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J07015F更1(0)
                 kou.J07015F更2(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             ' Response.Redirect with one argument ends the response by throwing
             ' ThreadAbortException, so when 処理2 is checked none of the output branches below run
@@ -103,14 +109,20 @@ Partial Public Class JMENU1
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前("JISY082", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J07015更(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             ' As above, this redirect ends the request, so the preview, CSV and PDF branches are
             ' skipped.
@@ -141,18 +153,24 @@ Partial Public Class JMENU1
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 For I = 1 To 60
                     mae.JIS前("JISY08F11B", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, I, Mn.複保F, 1, EdHcd市)
                 Next
                 mae.JIS前("JISY08F12B", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J07016F更1(0)
                 kou.J07016F更2(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J07016F画.aspx")
         End If
@@ -205,14 +223,20 @@ Partial Public Class JMENU1
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前("JISY083", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J07016更(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J07016画.aspx")
         End If
@@ -242,20 +266,26 @@ Partial Public Class JMENU1
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 For I = 1 To 60
                     ' The 7-2 forms pass 887 literally in the last argument instead of EdHcd市, so
                     ' changing that constant does not reach them.
                     mae.JIS前("JISY08F221", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, I, Mn.複保F, 1, 887)
                 Next
                 mae.JIS前("JISY08F222", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J07021F更1(0)
                 kou.J07021F更2(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J07021F画.aspx")
         End If
@@ -310,18 +340,24 @@ Partial Public Class JMENU1
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 For I = 1 To 60
                     mae.JIS前("JISY08F21F", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, I, Mn.複保F, 1, 887)
                 Next
                 mae.JIS前("JISY08F22F", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J07021FZ更1(0)
                 kou.J07021FZ更2(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J07021FZ画.aspx")
         End If
@@ -374,14 +410,20 @@ Partial Public Class JMENU1
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前("JISY0812", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J07021更(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J07021画.aspx")
         End If
@@ -453,19 +495,25 @@ Partial Public Class JMENU1
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 ' This form prepares indexes 1 to 36, not 1 to 60 like the other attachment forms.
                 For I = 1 To 36
                     mae.JIS前("JISY08F21C", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, I, Mn.複保F, 1, 887)
                 Next
                 mae.JIS前("JISY08F22C", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J07022F更1(0)
                 kou.J07022F更2(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J07022F画.aspx")
         End If
@@ -518,14 +566,20 @@ Partial Public Class JMENU1
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前("JISY0812A", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J07022更(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J07022画.aspx")
         End If

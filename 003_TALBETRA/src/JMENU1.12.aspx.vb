@@ -22,6 +22,7 @@ Partial Public Class JMENU1
             ' straight to the edit screen.
             If gLock = 0 Then
                 mae.Open()
+                Try
                 ' JIS前 is called once for each index 1 through 36 on JISY08F21D, then once more
                 ' with index 0 on JISY08F22D. Every call gets the same year, prefecture, insurer,
                 ' 複保F, 1 and EdHcd市.
@@ -30,8 +31,11 @@ Partial Public Class JMENU1
                 Next
                 mae.JIS前("JISY08F22D", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市)
                 ' mae is closed before kou is opened, so the two are never open together.
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 ' The year, prefecture and insurer are assigned before the update calls, in the
                 ' same order as in every handler.
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
@@ -39,7 +43,9 @@ Partial Public Class JMENU1
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J07023F更1(0)
                 kou.J07023F更2(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             ' Response.Redirect ends the request here, so the print, CSV and PDF branches below
             ' never run for 処理2. It redirects even when gLock is nonzero, which opens the edit
@@ -117,14 +123,20 @@ Partial Public Class JMENU1
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前("JISY0922", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J07023更(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J07023画.aspx")
         End If
@@ -157,18 +169,24 @@ Partial Public Class JMENU1
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 For ss = 1 To 36
                     mae.JIS前("JISY08F21E", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, ss, Mn.複保F, 1, EdHcd市)
                 Next
                 mae.JIS前("JISY08F22E", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J07024F更1(0)
                 kou.J07024F更2(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J07024F画.aspx")
         End If
@@ -226,14 +244,20 @@ Partial Public Class JMENU1
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前("JISY0923", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J07024更(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J07024画.aspx")
         End If
@@ -264,18 +288,24 @@ Partial Public Class JMENU1
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 For ss = 1 To 36
                     mae.JIS前("JISY08F21A", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, ss, Mn.複保F, 1, EdHcd市)
                 Next
                 mae.JIS前("JISY08F22A", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J07025F更1(0)
                 kou.J07025F更2(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J07025F画.aspx")
         End If
@@ -334,14 +364,20 @@ Partial Public Class JMENU1
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前("JISY0822", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J07025更(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J07025画.aspx")
         End If
@@ -372,18 +408,24 @@ Partial Public Class JMENU1
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 For ss = 1 To 36
                     mae.JIS前("JISY08F21B", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, ss, Mn.複保F, 1, EdHcd市)
                 Next
                 mae.JIS前("JISY08F22B", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J07026F更1(0)
                 kou.J07026F更2(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J07026F画.aspx")
         End If
@@ -441,14 +483,20 @@ Partial Public Class JMENU1
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前("JISY0832", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J07026更(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J07026画.aspx")
         End If
@@ -480,6 +528,7 @@ Partial Public Class JMENU1
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
 
                 For s = 1 To 36
                     ' Form 7-3(1) passes 887 where the 7-2 handlers pass EdHcd市. JS印 below uses
@@ -487,8 +536,11 @@ Partial Public Class JMENU1
                     mae.JIS前("JISY08F31", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, Mn.複保F, 1, 887)
                 Next
                 mae.JIS前("JISY08F32", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
 
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
@@ -496,7 +548,9 @@ Partial Public Class JMENU1
                 kou.J07031F更1(0)
                 kou.J07031F更2(0)
 
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J07031F画.aspx")
         End If

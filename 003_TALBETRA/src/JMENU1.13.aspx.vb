@@ -15,16 +15,22 @@ Partial Public Class JMENU1
                 ' Every handler keeps this order: mae.JIS前, mae.Close, then the kou field setup
                 ' and the kou update call.
                 mae.Open()
+                Try
                 mae.JIS前("JISY0813", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 ' kou's year and the two codes are set before J07031更 runs, because it works from
                 ' whatever these fields hold.
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J07031更(0)
+                Finally
                 kou.Close()
+                End Try
             End If
 
             ' Response.Redirect ends the request here. So the print, CSV and PDF blocks below
@@ -125,6 +131,7 @@ Partial Public Class JMENU1
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
 
                 ' JIS前 runs once for each s from 1 to 36 with JISY08F111, then once with s = 0 for
                 ' JISY08F112, for 37 calls in all.
@@ -134,9 +141,12 @@ Partial Public Class JMENU1
 
                 mae.JIS前("JISY08F112", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, 887)
 
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 '更新クラスの初期値をセット
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
@@ -145,7 +155,9 @@ Partial Public Class JMENU1
                 ' Both update steps run, 更1 first and then 更2.
                 kou.J07032F更1(0)
                 kou.J07032F更2(0)
+                Finally
                 kou.Close()
+                End Try
             End If
 
             Response.Redirect("J07032F画.aspx")
@@ -214,16 +226,22 @@ Partial Public Class JMENU1
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前("JISY08A", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 '更新クラスの初期値をセット
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
 
                 kou.J07032更(0)
+                Finally
                 kou.Close()
+                End Try
             End If
 
             Response.Redirect("J07032画.aspx")
@@ -303,6 +321,7 @@ Partial Public Class JMENU1
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
 
                 ' Same 36-plus-one pattern as the 7-3(2) attached table, but it uses EdHcd市 as the
                 ' last argument instead of 887.
@@ -312,9 +331,12 @@ Partial Public Class JMENU1
 
                 mae.JIS前("JISY08F32C", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市)
 
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 '更新クラスの初期値をセット
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
@@ -322,7 +344,9 @@ Partial Public Class JMENU1
 
                 kou.J07033F更1(0)
                 kou.J07033F更2(0)
+                Finally
                 kou.Close()
+                End Try
             End If
 
             Response.Redirect("J07033F画.aspx")
@@ -384,16 +408,22 @@ Partial Public Class JMENU1
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前("JISY0932", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 '更新クラスの初期値をセット
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
 
                 kou.J07033更(0)
+                Finally
                 kou.Close()
+                End Try
             End If
 
             Response.Redirect("J07033画.aspx")
@@ -434,6 +464,7 @@ Partial Public Class JMENU1
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
 
                 For s = 1 To 36
                     mae.JIS前("JISY08F31D", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, Mn.複保F, 1, EdHcd市)
@@ -441,9 +472,12 @@ Partial Public Class JMENU1
 
                 mae.JIS前("JISY08F32D", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市)
 
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 '更新クラスの初期値をセット
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
@@ -451,7 +485,9 @@ Partial Public Class JMENU1
 
                 kou.J07034F更1(0)
                 kou.J07034F更2(0)
+                Finally
                 kou.Close()
+                End Try
             End If
 
             Response.Redirect("J07034F画.aspx")
@@ -511,16 +547,22 @@ Partial Public Class JMENU1
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前("JISY0933", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 '更新クラスの初期値をセット
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
 
                 kou.J07034更(0)
+                Finally
                 kou.Close()
+                End Try
             End If
 
             Response.Redirect("J07034画.aspx")
@@ -560,6 +602,7 @@ Partial Public Class JMENU1
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
 
                 For s = 1 To 36
                     mae.JIS前("JISY08F31A", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, Mn.複保F, 1, EdHcd市)
@@ -567,9 +610,12 @@ Partial Public Class JMENU1
 
                 mae.JIS前("JISY08F32A", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市)
 
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 '更新クラスの初期値をセット
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
@@ -577,7 +623,9 @@ Partial Public Class JMENU1
 
                 kou.J07035F更1(0)
                 kou.J07035F更2(0)
+                Finally
                 kou.Close()
+                End Try
             End If
 
             Response.Redirect("J07035F画.aspx")
@@ -638,16 +686,22 @@ Partial Public Class JMENU1
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前("JISY0823", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 '更新クラスの初期値をセット
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
 
                 kou.J07035更(0)
+                Finally
                 kou.Close()
+                End Try
             End If
 
             Response.Redirect("J07035画.aspx")

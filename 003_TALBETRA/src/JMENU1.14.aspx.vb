@@ -14,14 +14,20 @@ Partial Public Class JMENU1
             ' kou update opens, and the handlers for the other forms keep this same order.
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前("JISY0834", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J07046更(0)
+                Finally
                 kou.Close()
+                End Try
 
             End If
             ' This redirect is reached whether or not the data was rebuilt, so a locked year still
@@ -70,6 +76,7 @@ Partial Public Class JMENU1
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 ' The same JIS前 call runs for four blocks of nine values, 1–9, 16–24, 31–39 and
                 ' 46–54, each starting 15 after the last. Values such as 10–15 are never passed.
                 ' That makes 36 calls, then one closing call with 0.
@@ -86,9 +93,12 @@ Partial Public Class JMENU1
                     mae.JIS前("JISY09F11", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, Mn.複保F, StHcd組, 887)
                 Next
                 mae.JIS前("JISY09F12", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -96,7 +106,9 @@ Partial Public Class JMENU1
                 ' are given 0, as in the single-update forms.
                 kou.J0801F更1(0)
                 kou.J0801F更2(0)
+                Finally
                 kou.Close()
+                End Try
 
             End If
             Response.Redirect("J0801F画.aspx")
@@ -150,14 +162,20 @@ Partial Public Class JMENU1
 
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前("JISY091", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J0801更(0)
+                Finally
                 kou.Close()
+                End Try
 
             End If
             Response.Redirect("J0801画.aspx")
@@ -189,6 +207,7 @@ Partial Public Class JMENU1
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 For s = 1 To 9
                     mae.JIS前("JISY09F21", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, Mn.複保F, StHcd組, 887)
                 Next
@@ -202,15 +221,20 @@ Partial Public Class JMENU1
                     mae.JIS前("JISY09F21", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, Mn.複保F, StHcd組, 887)
                 Next
                 mae.JIS前("JISY09F22", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J08021F更1(0)
                 kou.J08021F更2(0)
+                Finally
                 kou.Close()
+                End Try
 
             End If
             Response.Redirect("J08021F画.aspx")
@@ -261,6 +285,7 @@ Partial Public Class JMENU1
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 For s = 1 To 9
                     ' The per-value calls here go through JIS前08, while the closing call below
                     ' uses JIS前.
@@ -276,15 +301,20 @@ Partial Public Class JMENU1
                     mae.JIS前08("JISY09F21B", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, Mn.複保F, StHcd組, 887)
                 Next
                 mae.JIS前("JISY09F22B", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J08021FZ更1(0)
                 kou.J08021FZ更2(0)
+                Finally
                 kou.Close()
+                End Try
 
             End If
             Response.Redirect("J08021FZ画.aspx")
@@ -335,14 +365,20 @@ Partial Public Class JMENU1
 
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前("JISY0912", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J08021更(0)
+                Finally
                 kou.Close()
+                End Try
 
             End If
             Response.Redirect("J08021画.aspx")
@@ -374,6 +410,7 @@ Partial Public Class JMENU1
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 ' This form uses blocks of seven values, 1–7, 10–16, 19–25 and 28–34, each
                 ' starting 9 after the last. That makes 28 calls, then the closing call with 0.
                 For s = 1 To 7
@@ -389,15 +426,20 @@ Partial Public Class JMENU1
                     mae.JIS前("JISY09F21A", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, Mn.複保F, StHcd組, 887)
                 Next
                 mae.JIS前("JISY09F22A", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J08022F更1(0)
                 kou.J08022F更2(0)
+                Finally
                 kou.Close()
+                End Try
 
             End If
             Response.Redirect("J08022F画.aspx")
@@ -448,14 +490,20 @@ Partial Public Class JMENU1
 
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前("JISY0912A", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J08022更(0)
+                Finally
                 kou.Close()
+                End Try
 
             End If
             Response.Redirect("J08022画.aspx")

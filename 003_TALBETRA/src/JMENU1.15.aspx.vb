@@ -14,6 +14,7 @@ Partial Public Class JMENU1
             If gLock = 0 Then
                 '前処理
                 mae.Open()
+                Try
                 ' The fourth argument runs over 1–7, 10–16, 19–25 and 28–34, 28 calls in all; 8,
                 ' 9, 17, 18, 26 and 27 are never passed. The closing JISY09F32 call passes 0
                 ' instead. The same pattern is used for 8-3(2) and 8-4.
@@ -30,10 +31,13 @@ Partial Public Class JMENU1
                     mae.JIS前("JISY09F31", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, Mn.複保F, StHcd組, 887)
                 Next s
                 mae.JIS前("JISY09F32", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 'データ更新
                 kou.Open()
+                Try
                 ' Set the year and both numbers on kou before any update call, because the update
                 ' calls themselves take only 0.
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
@@ -41,7 +45,9 @@ Partial Public Class JMENU1
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J08031F更1(0)          '第8-3(1)号附表(1)-1過年度事業税所得変更分の更新
                 kou.J08031F更2(0)          '第8-3(1)号附表(1)-2過年度事業税所得変更分以外の更新
+                Finally
                 kou.Close()
+                End Try
             End If
             ' Response.Redirect ends the request here, so when 処理2 is checked none of the print,
             ' CSV or PDF steps below run. The redirect also happens when gLock is not 0: the edit
@@ -119,16 +125,22 @@ Partial Public Class JMENU1
             If gLock = 0 Then
 
                 mae.Open()
+                Try
                 mae.JIS前("JISY0913", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 'データ更新
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J08031更(0)            '事業所得に関する事項　様式８－３の更新
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J08031画.aspx")
 
@@ -166,6 +178,7 @@ Partial Public Class JMENU1
             '前処理
             If gLock = 0 Then
                 mae.Open()
+                Try
                 For s = 1 To 7
                     mae.JIS前("JISY08F211", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, Mn.複保F, StHcd組, 887)
                 Next s
@@ -179,16 +192,21 @@ Partial Public Class JMENU1
                     mae.JIS前("JISY08F211", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, Mn.複保F, StHcd組, 887)
                 Next s
                 mae.JIS前("JISY08F212", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 'データ更新
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J08032F更1(0)        '第8-3(2)号附表(1)-1過年度事業税所得変更分の更新
                 kou.J08032F更2(0)        '第8-3(2)号附表(1)-2過年度事業税所得変更分以外の更新
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J08032F画.aspx")
         End If
@@ -248,16 +266,22 @@ Partial Public Class JMENU1
             If gLock = 0 Then
 
                 mae.Open()
+                Try
                 mae.JIS前("JISY08B", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 'データ更新
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J08032更(0)          '第8-3(2)号附表　事業所得に関する事項　更新
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J08032画.aspx")
         End If
@@ -292,6 +316,7 @@ Partial Public Class JMENU1
             '前処理
             If gLock = 0 Then
                 mae.Open()
+                Try
                 For s = 1 To 7
                     mae.JIS前("JISY09F41", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, Mn.複保F, StHcd組, 887)
                 Next s
@@ -305,16 +330,21 @@ Partial Public Class JMENU1
                     mae.JIS前("JISY09F41", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, Mn.複保F, StHcd組, 887)
                 Next s
                 mae.JIS前("JISY09F42", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 'データ更新
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J0804F更1(0)
                 kou.J0804F更2(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J0804F画.aspx")
         End If
@@ -374,16 +404,22 @@ Partial Public Class JMENU1
             If gLock = 0 Then
 
                 mae.Open()
+                Try
                 mae.JIS前("JISY0914", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 'データ更新
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J0804更(0)             '第8-4号附表　事業所得に関する事項　更新
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J0804画.aspx")
         End If
@@ -422,6 +458,7 @@ Partial Public Class JMENU1
             '前処理
             If gLock = 0 Then
                 mae.Open()
+                Try
                 ' Forms 6 pass 1 and EdHcd市 where forms 8 pass StHcd組 and 887. The two spans,
                 ' 1–299 and 300–887, meet without overlapping. jan.JS印 takes the same pair for
                 ' each form.
@@ -430,9 +467,12 @@ Partial Public Class JMENU1
                 ' Argument 4 matches the only JIS前 call in 様060010Z_Click, so recalculating form
                 ' 6(1) also redoes that step for the continuation sheet.
                 mae.JIS前("JISY07001", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 4, Mn.複保F, 1, EdHcd市)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -472,7 +512,9 @@ Partial Public Class JMENU1
                 kou.J06001更43(0)
                 kou.J06001更51(0)
                 kou.J06001更52(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J06001画.aspx")
 
@@ -509,15 +551,21 @@ Partial Public Class JMENU1
             '前処理
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前("JISY07001", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 4, Mn.複保F, 1, EdHcd市)   '分割有。続紙判定用の一時退避
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J06001Z更51(0)    '税務署記載用
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J06001Z画.aspx")
 
@@ -552,12 +600,16 @@ Partial Public Class JMENU1
             '前処理
             If gLock = 0 Then
                 mae.Open()
+                Try
                 ' Only these two calls run; unlike form 6(1), nothing follows with 4.
                 mae.JIS前("JISY07001", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 1, Mn.複保F, 1, EdHcd市)   '分割無、市の処理 初期化
                 mae.JIS前("JISY07002", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 1, Mn.複保F, 1, EdHcd市)   '分割無、市の処理 初期化
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -574,7 +626,9 @@ Partial Public Class JMENU1
                 kou.J06002更33(0)
                 kou.J06002更51(0)
                 kou.J06002更52(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J06002画.aspx")
 

@@ -16,11 +16,15 @@ Partial Public Class JMENU1
                 ' The copy through mae finishes, and mae is closed, before kou is opened. 様式６（３）
                 ' passes 2 as the fifth argument, and 様式６（４） uses the same ids with 3.
                 mae.Open()
+                Try
                 '管理用族コピー（当年度⇒年度先頭）
                 mae.JIS前("JISY07001", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 2, Mn.複保F, 1, EdHcd市)
                 mae.JIS前("JISY07002", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 2, Mn.複保F, 1, EdHcd市)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 ' The update calls get only a 0 argument, so year, prefecture number and insurer
                 ' number reach kou through these fields. Set all three before the first update
                 ' call.
@@ -51,7 +55,9 @@ Partial Public Class JMENU1
                 kou.J06003更43(0)
                 kou.J06003更51(0)
                 kou.J06003更52(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J06003画.aspx")
         End If
@@ -84,11 +90,15 @@ Partial Public Class JMENU1
                 ' The fifth argument is 3 here, against 2 for 様式６（３) with the same ids. In the
                 ' copy, that value is all that separates the two forms.
                 mae.Open()
+                Try
                 '管理用族コピー（当年度⇒年度先頭）
                 mae.JIS前("JISY07001", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 3, Mn.複保F, 1, EdHcd市)
                 mae.JIS前("JISY07002", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 3, Mn.複保F, 1, EdHcd市)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -104,7 +114,9 @@ Partial Public Class JMENU1
                 kou.J06004更33(0)
                 kou.J06004更51(0)
                 kou.J06004更52(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J06004画.aspx")
         End If
@@ -130,11 +142,15 @@ Partial Public Class JMENU1
                 ' 様式６（５）, 様式６（６） and 様式６－Ｂ copy with their own ids, suffixed A, B and C, and pass
                 ' 0 as the fifth argument.
                 mae.Open()
+                Try
                 '管理用族コピー（当年度⇒年度先頭）
                 mae.JIS前("JISY07001A", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市)
                 mae.JIS前("JISY07002A", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -158,7 +174,9 @@ Partial Public Class JMENU1
                 kou.J06005更43(0)
                 kou.J06005更51(0)
                 kou.J06005更52(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J06005画.aspx")
         End If
@@ -182,11 +200,15 @@ Partial Public Class JMENU1
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 '管理用族コピー（当年度⇒年度先頭）
                 mae.JIS前("JISY07001B", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市)
                 mae.JIS前("JISY07002B", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -210,7 +232,9 @@ Partial Public Class JMENU1
                 kou.J06006更43(0)
                 kou.J06006更51(0)
                 kou.J06006更52(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J06006画.aspx")
         End If
@@ -235,9 +259,12 @@ Partial Public Class JMENU1
         ' not redirect, so a later action block in this handler can also run on the same click.
         If 処理1.Checked = True Then
             mae.Open()
+            Try
             '管理用族コピー（当年度⇒年度先頭）
             mae.JIS前("JISY07001C", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市)
+            Finally
             mae.Close()
+            End Try
             ten.Open()
             ten.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
             ten.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
@@ -247,11 +274,14 @@ Partial Public Class JMENU1
             ten.J0600B転(Mn.複保F)
             ten.Close()
             kou.Open()
+            Try
             kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
             kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
             kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
             kou.J0600B更(Mn.複保F)
+            Finally
             kou.Close()
+            End Try
             ' JS画 gets the pair (1, 887), which spans both display-order ranges, while the copy
             ' above stops at EdHcd市.
             jan.JS画(gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, 887)
@@ -263,16 +293,22 @@ Partial Public Class JMENU1
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 ' Edit preparation repeats only the copy. The transfer through ten runs only under
                 ' aggregation.
                 mae.JIS前("JISY07001C", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J0600B更(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J0600B画.aspx")
         End If
@@ -299,12 +335,16 @@ Partial Public Class JMENU1
                 ' continuation sheet (様060110Z) repeats only the last of these, so change the two
                 ' handlers together.
                 mae.Open()
+                Try
                 '管理用族コピー（当年度⇒年度先頭）
                 mae.JIS前("JISY07011", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, StHcd組, 887)
                 mae.JIS前("JISY07012", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, StHcd組, 887)
                 mae.JIS前("JISY07011", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 2, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -337,7 +377,9 @@ Partial Public Class JMENU1
                 kou.J06011更43(0)
                 kou.J06011更51(0)
                 kou.J06011更52(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J06011画.aspx")
         End If
@@ -366,10 +408,14 @@ Partial Public Class JMENU1
                 ' Only the JISY07011 copy with 2 runs here. The copies with 0 are made only from
                 ' 様060110.
                 mae.Open()
+                Try
                 '管理用族コピー（当年度⇒年度先頭）
                 mae.JIS前("JISY07011", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 2, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -400,7 +446,9 @@ Partial Public Class JMENU1
                 kou.J06011更43(0)
                 kou.J06011更51(0)
                 kou.J06011更52(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J06011Z画.aspx")
         End If
@@ -426,12 +474,16 @@ Partial Public Class JMENU1
                 ' This follows the 様060110 pattern with 3, 3 and then 4 in place of 0, 0 and 2.
                 ' The continuation sheet (様060111Z) repeats only the copy with 4.
                 mae.Open()
+                Try
                 '管理用族コピー（当年度⇒年度先頭）
                 mae.JIS前("JISY07011", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 3, Mn.複保F, StHcd組, 887)
                 mae.JIS前("JISY07012", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 3, Mn.複保F, StHcd組, 887)
                 mae.JIS前("JISY07011", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 4, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -464,7 +516,9 @@ Partial Public Class JMENU1
                 kou.J060111更43(0)
                 kou.J060111更51(0)
                 kou.J060111更52(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J060111画.aspx")
         End If
@@ -490,10 +544,14 @@ Partial Public Class JMENU1
                 ' Only the JISY07011 copy with 4 runs here. The copies with 3 are made only from
                 ' 様060111.
                 mae.Open()
+                Try
                 '管理用族コピー（当年度⇒年度先頭）
                 mae.JIS前("JISY07011", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 4, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -524,7 +582,9 @@ Partial Public Class JMENU1
                 kou.J060111更43(0)
                 kou.J060111更51(0)
                 kou.J060111更52(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J060111Z画.aspx")
         End If

@@ -16,14 +16,18 @@ Partial Public Class JMENU1
                 ' mae is closed before kou is opened, so the two are never open together in this
                 ' step.
                 mae.Open()
+                Try
                 mae.JIS前("JISY07011", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 6, Mn.複保F, StHcd組, 887)
                 mae.JIS前("JISY07012", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 6, Mn.複保F, StHcd組, 887)
                 ' Value 7 is the one the continuation-sheet handler prepares. Rebuilding the main
                 ' sheet therefore prepares the values for both sheets.
                 mae.JIS前("JISY07011", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 7, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 ' The update calls take no key arguments, so kou's three key fields must be
                 ' assigned before the first of them.
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
@@ -59,7 +63,9 @@ Partial Public Class JMENU1
                 kou.J060112更43(0)
                 kou.J060112更51(0)
                 kou.J060112更52(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             ' Response.Redirect with one argument ends the response. When 処理2 is checked, the
             ' print, CSV and formula blocks below never run.
@@ -107,13 +113,17 @@ Partial Public Class JMENU1
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 ' Only value 7 is prepared here. The JISY07012 step and value 6 run only from the
                 ' main-sheet handler, even though the update sequence below is the shared full
                 ' one.
                 mae.JIS前("JISY07011", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 7, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -144,7 +154,9 @@ Partial Public Class JMENU1
                 kou.J060112更43(0)
                 kou.J060112更51(0)
                 kou.J060112更52(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             ' As in the main-sheet handler, this redirect ends the response, so the remaining
             ' blocks are skipped whenever 処理2 is checked.
@@ -186,12 +198,16 @@ Partial Public Class JMENU1
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前("JISY07011", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 9, Mn.複保F, StHcd組, 887)
                 mae.JIS前("JISY07012", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 9, Mn.複保F, StHcd組, 887)
                 mae.JIS前("JISY07011", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 10, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -224,7 +240,9 @@ Partial Public Class JMENU1
                 kou.J060113更43(0)
                 kou.J060113更51(0)
                 kou.J060113更52(0)
+                Finally
                 kou.Close()
+                End Try
 
             End If
             Response.Redirect("J060113画.aspx")
@@ -264,10 +282,14 @@ Partial Public Class JMENU1
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前("JISY07011", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 10, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -298,7 +320,9 @@ Partial Public Class JMENU1
                 kou.J060113更43(0)
                 kou.J060113更51(0)
                 kou.J060113更52(0)
+                Finally
                 kou.Close()
+                End Try
 
             End If
             Response.Redirect("J060113Z画.aspx")
@@ -338,12 +362,16 @@ Partial Public Class JMENU1
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前("JISY07011", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 12, Mn.複保F, StHcd組, 887)
                 mae.JIS前("JISY07012", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 12, Mn.複保F, StHcd組, 887)
                 mae.JIS前("JISY07011", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 13, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -376,7 +404,9 @@ Partial Public Class JMENU1
                 kou.J060114更43(0)
                 kou.J060114更51(0)
                 kou.J060114更52(0)
+                Finally
                 kou.Close()
+                End Try
 
             End If
             Response.Redirect("J060114画.aspx")
@@ -416,10 +446,14 @@ Partial Public Class JMENU1
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前("JISY07011", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 13, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -450,7 +484,9 @@ Partial Public Class JMENU1
                 kou.J060114更43(0)
                 kou.J060114更51(0)
                 kou.J060114更52(0)
+                Finally
                 kou.Close()
+                End Try
 
             End If
             Response.Redirect("J060114Z画.aspx")
@@ -491,11 +527,15 @@ Partial Public Class JMENU1
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前("JISY07011", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 1, Mn.複保F, StHcd組, 887)
                 mae.JIS前("JISY07012", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 1, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -514,7 +554,9 @@ Partial Public Class JMENU1
                 kou.J06012更33(0)
                 kou.J06012更51(0)
                 kou.J06012更52(0)
+                Finally
                 kou.Close()
+                End Try
 
             End If
             Response.Redirect("J06012画.aspx")
@@ -554,11 +596,15 @@ Partial Public Class JMENU1
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前("JISY07011", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 5, Mn.複保F, StHcd組, 887)
                 mae.JIS前("JISY07012", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 5, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -575,7 +621,9 @@ Partial Public Class JMENU1
                 kou.J060121更33(0)
                 kou.J060121更51(0)
                 kou.J060121更52(0)
+                Finally
                 kou.Close()
+                End Try
 
             End If
 
@@ -619,11 +667,15 @@ Partial Public Class JMENU1
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前("JISY07011", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 8, Mn.複保F, StHcd組, 887)
                 mae.JIS前("JISY07012", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 8, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -639,7 +691,9 @@ Partial Public Class JMENU1
                 kou.J060122更33(0)
                 kou.J060122更51(0)
                 kou.J060122更52(0)
+                Finally
                 kou.Close()
+                End Try
 
             End If
             Response.Redirect("J060122画.aspx")

@@ -12,12 +12,16 @@ Partial Public Class JMENU1
             ' the entry screen with whatever data already exists.
             If gLock = 0 Then
                 mae.Open()
+                Try
                 ' 様060124_Click makes the same two JISY0701x calls with 14 in place of 11.
                 mae.JIS前("JISY07011", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 11, Mn.複保F, StHcd組, 887)
                 mae.JIS前("JISY07012", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 11, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 ' The 更 calls below take no page values as arguments, so kou gets these three
                 ' after Open and before any of them.
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
@@ -37,7 +41,9 @@ Partial Public Class JMENU1
                 kou.J060123更33(0)
                 kou.J060123更51(0)
                 kou.J060123更52(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             ' Response.Redirect ends the request by default, so when 処理2 is checked the print, CSV
             ' and PDF blocks below never run on the same click.
@@ -70,11 +76,15 @@ Partial Public Class JMENU1
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前("JISY07011", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 14, Mn.複保F, StHcd組, 887)
                 mae.JIS前("JISY07012", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 14, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -90,7 +100,9 @@ Partial Public Class JMENU1
                 kou.J060124更33(0)
                 kou.J060124更51(0)
                 kou.J060124更52(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J060124画.aspx")
         End If
@@ -117,14 +129,18 @@ Partial Public Class JMENU1
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 ' 様060220_Click makes the same JISY07021/07022 calls with 1. 様060210Z_Click makes
                 ' only the call with 2.
                 mae.JIS前("JISY07021", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, StHcd組, 887)          '③　旅費
                 mae.JIS前("JISY07022", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, StHcd組, 887)          '      自己負担額
                 mae.JIS前("JISY07021", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 2, Mn.複保F, StHcd組, 887)          '④　非常勤消費税額
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -161,7 +177,9 @@ Partial Public Class JMENU1
 
                 kou.J06021更51(0)
                 kou.J06021更52(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J06021画.aspx")
         End If
@@ -190,12 +208,16 @@ Partial Public Class JMENU1
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 ' Only the 非常勤消費税額 call from 様060210_Click is repeated here, but the kou steps
                 ' below are the full 06021 sequence.
                 mae.JIS前("JISY07021", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 2, Mn.複保F, StHcd組, 887)          '④　非常勤消費税額
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -230,7 +252,9 @@ Partial Public Class JMENU1
 
                 kou.J06021更51(0)
                 kou.J06021更52(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J06021Z画.aspx")
         End If
@@ -259,12 +283,16 @@ Partial Public Class JMENU1
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前("JISY07021", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 1, Mn.複保F, StHcd組, 887)          '③旅費
                 mae.JIS前("JISY07022", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 1, Mn.複保F, StHcd組, 887)          '　自己負担額
 
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -282,7 +310,9 @@ Partial Public Class JMENU1
 
                 kou.J06022更51(0)
                 kou.J06022更52(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J06022画.aspx")
         End If
@@ -309,14 +339,18 @@ Partial Public Class JMENU1
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 ' Same pattern as 様060210_Click, using JISY0703x. 様060320_Click uses 1, and
                 ' 様060310Z_Click makes only the call with 2.
                 mae.JIS前("JISY07031", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, StHcd組, 887)          '③　旅費
                 mae.JIS前("JISY07032", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, StHcd組, 887)          '　自己負担額
                 mae.JIS前("JISY07031", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 2, Mn.複保F, StHcd組, 887)          '④　非常勤消費税額
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -355,7 +389,9 @@ Partial Public Class JMENU1
 
                 kou.J06031更51(0)
                 kou.J06031更52(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J06031画.aspx")
         End If
@@ -381,10 +417,14 @@ Partial Public Class JMENU1
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前("JISY07031", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 2, Mn.複保F, StHcd組, 887)          '④　非常勤消費税額
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -421,7 +461,9 @@ Partial Public Class JMENU1
 
                 kou.J06031更51(0)
                 kou.J06031更52(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J06031Z画.aspx")
         End If
@@ -448,12 +490,16 @@ Partial Public Class JMENU1
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前("JISY07031", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 1, Mn.複保F, StHcd組, 887)          '③旅費
                 mae.JIS前("JISY07032", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 1, Mn.複保F, StHcd組, 887)          '　自己負担額
 
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -471,7 +517,9 @@ Partial Public Class JMENU1
 
                 kou.J06032更51(0)
                 kou.J06032更52(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J06032画.aspx")
         End If
@@ -499,8 +547,11 @@ Partial Public Class JMENU1
         ' gLock.
         If 処理1.Checked = True Then
             mae.Open()
+            Try
             mae.JIS前("JISY07041", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, StHcd組, 887)
+            Finally
             mae.Close()
+            End Try
 
             ' ten runs between the mae and kou stages. 転1 and 転5 take Mn.複保F, and the other three
             ' take no argument.
@@ -516,12 +567,15 @@ Partial Public Class JMENU1
             ten.Close()
 
             kou.Open()
+            Try
             kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
             kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
             kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
             ' Aggregation passes Mn.複保F here, while the preparation branch below passes 0.
             kou.J0604更(Mn.複保F)
+            Finally
             kou.Close()
+            End Try
 
 
             jan.JS画(gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, StHcd組, 887)
@@ -536,16 +590,22 @@ Partial Public Class JMENU1
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前("JISY07041", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 ' Passes 0 rather than Mn.複保F as in the aggregation branch above.
                 kou.J0604更(0)
+                Finally
                 kou.Close()
+                End Try
             End If
 
             ' The redirect sits outside the gLock check, so the entry screen opens even when

@@ -40,6 +40,7 @@ Partial Public Class JMENU1
 
         If 処理1.Checked = True Then
             mae.Open()
+            Try
 
             ''    JIS前処理
             mae.JIS前("JISNB", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, fup, 1, 887)
@@ -50,7 +51,9 @@ Partial Public Class JMENU1
             mae.JIS前("JISY07001C", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, fup, 1, EdHcd市)
             mae.JIS前("JISY07041", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, fup, StHcd組, 887)
             mae.JIS前("JISY01", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, fup, StHcd組, 887)
+            Finally
             mae.Close()
+            End Try
 
             ''    様式転記
             ten.Open()
@@ -101,6 +104,7 @@ Partial Public Class JMENU1
 
             ''    更新処理
             kou.Open()
+            Try
             kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
             kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
             kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -118,7 +122,9 @@ Partial Public Class JMENU1
 
             kou.J01更2(fup)
 
+            Finally
             kou.Close()
+            End Try
 
             ''	JS画処理
             jan.JS画(gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, fup, 1, 887)

@@ -30,15 +30,19 @@ Partial Public Class JMENU1
             If gLock = 0 Then
 
                 mae.Open()
+                Try
                 ' JIS前 is called once for each index 1 through 36, and only after all of them once
                 ' more with index 0 under the companion key.
                 For i = 1 To 36
                     Call mae.JIS前("JISY08F31B", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, i, Mn.複保F, 1, EdHcd市)
                 Next
                 Call mae.JIS前("JISY08F32B", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 ' The scope is set on kou after Open and before the update calls, which themselves
                 ' pass only 0.
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
@@ -47,7 +51,9 @@ Partial Public Class JMENU1
                 ' 更1 runs before 更2, and both run after the mae pass has finished and been closed.
                 Call kou.J07036F更1(0)
                 Call kou.J07036F更2(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             ' Response.Redirect with its default ends the request by raising ThreadAbortException,
             ' so when update is chosen nothing below runs in this postback. The redirect happens
@@ -118,15 +124,21 @@ Partial Public Class JMENU1
             If gLock = 0 Then
 
                 mae.Open()
+                Try
                 Call mae.JIS前("JISY0833", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 Call kou.J07036更(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J07036画.aspx")
         End If
@@ -164,20 +176,26 @@ Partial Public Class JMENU1
             If gLock = 0 Then
 
                 mae.Open()
+                Try
                 For i = 1 To 36                                      '共通対応 修正17
                     ' This form passes 887 rather than EdHcd市, and JS印 below uses 887 as well.
                     Call mae.JIS前("JISY08F41", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, i, Mn.複保F, 1, 887)
                 Next                                                 '共通対応 修正17
                 Call mae.JIS前("JISY08F42", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 Call kou.J07041F更1(0)              '共通対応 修正17
                 Call kou.J07041F更2(0)              '共通対応 修正17
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J07041F画.aspx")
         End If
@@ -231,14 +249,20 @@ Partial Public Class JMENU1
         If 処理2.Checked = True Then                               '処理区分が更新の場合
             If gLock = 0 Then
                 mae.Open()
+                Try
                 Call mae.JIS前("JISY0814", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, 887)          '共通対応 修正16
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 Call kou.J07041更(0)                      '共通対応 修正15
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J07041画.aspx")
         End If
@@ -323,19 +347,25 @@ Partial Public Class JMENU1
             If gLock = 0 Then
 
                 mae.Open()
+                Try
                 For i = 1 To 36                                      '共通対応 修正17
                     Call mae.JIS前("JISY08F41C", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, i, Mn.複保F, 1, EdHcd市)
                 Next                                                 '共通対応 修正17
                 Call mae.JIS前("JISY08F42C", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 Call kou.J07043F更1(0)              '共通対応 修正17
                 Call kou.J07043F更2(0)              '共通対応 修正17
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J07043F画.aspx")
         End If
@@ -389,14 +419,20 @@ Partial Public Class JMENU1
         If 処理2.Checked = True Then                               '処理区分が更新の場合
             If gLock = 0 Then
                 mae.Open()
+                Try
                 Call mae.JIS前("JISY093", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 Call kou.J07043更(0)                      '共通対応 修正15
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J07043画.aspx")
         End If
@@ -435,19 +471,25 @@ Partial Public Class JMENU1
             If gLock = 0 Then
 
                 mae.Open()
+                Try
                 For i = 1 To 36                                      '共通対応 修正17
                     Call mae.JIS前("JISY08F41A", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, i, Mn.複保F, 1, EdHcd市)
                 Next                                                 '共通対応 修正17
                 Call mae.JIS前("JISY08F42A", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 Call kou.J07045F更1(0)              '共通対応 修正17
                 Call kou.J07045F更2(0)              '共通対応 修正17
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J07045F画.aspx")
         End If
@@ -501,14 +543,20 @@ Partial Public Class JMENU1
         If 処理2.Checked = True Then                               '処理区分が更新の場合
             If gLock = 0 Then
                 mae.Open()
+                Try
                 Call mae.JIS前("JISY0824", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 Call kou.J07045更(0)                      '共通対応 修正15
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J07045画.aspx")
         End If
@@ -546,19 +594,25 @@ Partial Public Class JMENU1
             If gLock = 0 Then
 
                 mae.Open()
+                Try
                 For i = 1 To 36                                      '共通対応 修正17
                     Call mae.JIS前("JISY08F41B", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, i, Mn.複保F, 1, EdHcd市)
                 Next                                                 '共通対応 修正17
                 Call mae.JIS前("JISY08F42B", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 Call kou.J07046F更1(0)              '共通対応 修正17
                 Call kou.J07046F更2(0)              '共通対応 修正17
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J07046F画.aspx")
         End If

@@ -433,6 +433,7 @@ Partial Public Class JMENU1_K711
             ' When locked, the data is not rebuilt, but the entry page still opens.
             If gLock = 0 Then
                 mae.Open()
+                Try
                 ' Rows 1 to 60 go to JISY08KF711, then a single call with 0 goes to JISY08KF712.
                 ' The mae connection stays open across all 61 calls.
                 For i = 1 To 60
@@ -441,15 +442,20 @@ Partial Public Class JMENU1_K711
 
                 Next
                 mae.JIS前07("JISY08KF712", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7111", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ : kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ : kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 ' Both update steps run before the redirect, so the entry page opens on data
                 ' already prepared.
                 kou.J070111F更1(0, "7111")
                 kou.J070111F更2(0, "7111")
+                Finally
                 kou.Close()
+                End Try
             End If
 
             ' Response.Redirect ends the request here, so in mode 2 none of the code below runs.
@@ -521,14 +527,20 @@ Partial Public Class JMENU1_K711
 
             If gLock = 0 Then
                 mae.Open()
+                Try
                 ' One call with row 0 into JISY08K7, where the 附表 version runs a 60-row loop.
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7111", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ : kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ : kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070111更(0, "7111")
+                Finally
                 kou.Close()
+                End Try
             End If
 
             Response.Redirect("J070111画.aspx")

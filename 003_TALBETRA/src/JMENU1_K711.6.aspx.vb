@@ -13,14 +13,18 @@ Partial Public Class JMENU1_K711
         If 処理2.Checked Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 ' JISY08KF711 is prepared once for each index from 1 to 60, then JISY08KF712 once
                 ' with index 0. Both finish before mae is closed and the kou updates start.
                 For i = 1 To 60
                     mae.JIS前07("JISY08KF711", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, i, "7112", Mn.複保F, StHcd組, 887)
                 Next
                 mae.JIS前07("JISY08KF712", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7112", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 ' The three values are copied onto kou after Open and before the update calls,
                 ' because those calls take only 0 and the form code.
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
@@ -29,7 +33,9 @@ Partial Public Class JMENU1_K711
                 ' 更1 runs before 更2, and both get this button's form code.
                 kou.J070112F更1(0, "7112")
                 kou.J070112F更2(0, "7112")
+                Finally
                 kou.Close()
+                End Try
             End If
             ' Response.Redirect with one argument ends the response, so nothing below runs in this
             ' request when 処理2 is checked.
@@ -99,16 +105,22 @@ Partial Public Class JMENU1_K711
         If 処理2.Checked Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 ' A single call with index 0 replaces the 1-to-60 loop used by the 附表 handlers.
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7112", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 ' Shared by every main form on this page. Only the form code passed here differs.
                 kou.J070112更(0, "7112")
+                Finally
                 kou.Close()
+                End Try
             End If
             ' Redirect ends the response, so the print, CSV and PDF branches are skipped when 処理2
             ' is checked.
@@ -143,18 +155,24 @@ Partial Public Class JMENU1_K711
         If 処理2.Checked Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 For i = 1 To 60
                     mae.JIS前07("JISY08KF711", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, i, "7113", Mn.複保F, StHcd組, 887)
                 Next
                 mae.JIS前07("JISY08KF712", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7113", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070112F更1(0, "7113")
                 kou.J070112F更2(0, "7113")
+                Finally
                 kou.Close()
+                End Try
             End If
             ' Same screen as the (1-2) 附表. No form code is passed in the URL.
             Response.Redirect("J070112F画.aspx")
@@ -208,14 +226,20 @@ Partial Public Class JMENU1_K711
         If 処理2.Checked Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7113", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070112更(0, "7113")
+                Finally
                 kou.Close()
+                End Try
             End If
             ' Same screen as the (1-2) form. No form code is passed in the URL.
             Response.Redirect("J070112画.aspx")
@@ -246,18 +270,24 @@ Partial Public Class JMENU1_K711
         If 処理2.Checked Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 For i = 1 To 60
                     mae.JIS前07("JISY08KF711", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, i, "7114", Mn.複保F, StHcd組, 887)
                 Next
                 mae.JIS前07("JISY08KF712", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7114", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070112F更1(0, "7114")
                 kou.J070112F更2(0, "7114")
+                Finally
                 kou.Close()
+                End Try
             End If
             ' Shared (1-2) 附表 edit screen. The URL carries no form code.
             Response.Redirect("J070112F画.aspx")
@@ -311,14 +341,20 @@ Partial Public Class JMENU1_K711
         If 処理2.Checked Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7114", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070112更(0, "7114")
+                Finally
                 kou.Close()
+                End Try
             End If
             ' Shared (1-2) edit screen. The URL carries no form code.
             Response.Redirect("J070112画.aspx")
@@ -351,18 +387,24 @@ Partial Public Class JMENU1_K711
         If 処理2.Checked Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 For i = 1 To 60
                     mae.JIS前07("JISY08KF711", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, i, "7115", Mn.複保F, StHcd組, 887)
                 Next
                 mae.JIS前07("JISY08KF712", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7115", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070112F更1(0, "7115")
                 kou.J070112F更2(0, "7115")
+                Finally
                 kou.Close()
+                End Try
             End If
             ' Shared (1-2) 附表 edit screen. The URL carries no form code.
             Response.Redirect("J070112F画.aspx")
@@ -416,14 +458,20 @@ Partial Public Class JMENU1_K711
         If 処理2.Checked Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7115", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070112更(0, "7115")
+                Finally
                 kou.Close()
+                End Try
             End If
             ' Shared (1-2) edit screen. The URL carries no form code.
             Response.Redirect("J070112画.aspx")
@@ -457,18 +505,24 @@ Partial Public Class JMENU1_K711
         If 処理2.Checked Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 For i = 1 To 60
                     mae.JIS前07("JISY08KF711", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, i, "7116", Mn.複保F, StHcd組, 887)
                 Next
                 mae.JIS前07("JISY08KF712", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7116", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070112F更1(0, "7116")
                 kou.J070112F更2(0, "7116")
+                Finally
                 kou.Close()
+                End Try
             End If
             ' Shared (1-2) 附表 edit screen. The URL carries no form code.
             Response.Redirect("J070112F画.aspx")

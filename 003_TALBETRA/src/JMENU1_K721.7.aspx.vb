@@ -41,6 +41,7 @@ Partial Public Class JMENU1_K721
             ' opens on the stored data.
             If gLock = 0 Then
                 mae.Open()
+                Try
                 ' Sheet JISY08KF721 is prepared once for each facility number from 1 to 60, then
                 ' JISY08KF722 once with facility number 0. A facility numbered above 60 gets no
                 ' sheet.
@@ -50,8 +51,11 @@ Partial Public Class JMENU1_K721
                 mae.JIS前07("JISY08KF722", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7211", Mn.複保F, StHcd組, 887)
                 ' mae is closed before kou opens, so preparation of every sheet is finished before
                 ' the update reads it.
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 ' The year, prefecture and insurer are set on kou before the update calls, because
                 ' those calls take only a count and the form code.
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
@@ -60,7 +64,9 @@ Partial Public Class JMENU1_K721
                 ' Update 1 runs before update 2, and both get the same form code.
                 kou.J070211F更1(0, "7211")
                 kou.J070211F更2(0, "7211")
+                Finally
                 kou.Close()
+                End Try
             End If
             ' Response.Redirect with no second argument ends the response here, so a prepare
             ' request never reaches the print, CSV or formula branches below.
@@ -126,12 +132,16 @@ Partial Public Class JMENU1_K721
         If 処理2.Checked Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 For 施設号 = 1 To 60
                     mae.JIS前07("JISY08KF721", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 施設号, "7211Z", Mn.複保F, StHcd組, 887)
                 Next
                 mae.JIS前07("JISY08KF722", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7211Z", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -139,7 +149,9 @@ Partial Public Class JMENU1_K721
                 ' take the codes without Z.
                 kou.J070211FZ更1(0, "7211Z")
                 kou.J070211FZ更2(0, "7211Z")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070211FZ画.aspx")
         End If
@@ -185,16 +197,22 @@ Partial Public Class JMENU1_K721
         If 処理2.Checked Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7211", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 ' The main form update gets both its own code and the code of its continuation
                 ' sheet, e.g. "7211" and "7211Z".
                 kou.J070211更(0, "7211", "7211Z")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070211画.aspx")
         End If
@@ -219,18 +237,24 @@ Partial Public Class JMENU1_K721
         If 処理2.Checked Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 For 施設号 = 1 To 60
                     mae.JIS前07("JISY08KF721", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 施設号, "7212", Mn.複保F, StHcd組, 887)
                 Next
                 mae.JIS前07("JISY08KF722", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7212", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070211F更1(0, "7212")
                 kou.J070211F更2(0, "7212")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070211F画.aspx")
         End If
@@ -279,18 +303,24 @@ Partial Public Class JMENU1_K721
         If 処理2.Checked Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 For 施設号 = 1 To 60
                     mae.JIS前07("JISY08KF721", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 施設号, "7212Z", Mn.複保F, StHcd組, 887)
                 Next
                 mae.JIS前07("JISY08KF722", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7212Z", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070211FZ更1(0, "7212Z")
                 kou.J070211FZ更2(0, "7212Z")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070211FZ画.aspx")
         End If
@@ -337,14 +367,20 @@ Partial Public Class JMENU1_K721
         If 処理2.Checked Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7212", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070211更(0, "7212", "7212Z")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070211画.aspx")
         End If
@@ -369,18 +405,24 @@ Partial Public Class JMENU1_K721
         If 処理2.Checked Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 For 施設号 = 1 To 60
                     mae.JIS前07("JISY08KF721", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 施設号, "7213", Mn.複保F, StHcd組, 887)
                 Next
                 mae.JIS前07("JISY08KF722", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7213", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070211F更1(0, "7213")
                 kou.J070211F更2(0, "7213")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070211F画.aspx")
         End If
@@ -427,18 +469,24 @@ Partial Public Class JMENU1_K721
         If 処理2.Checked Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 For 施設号 = 1 To 60
                     mae.JIS前07("JISY08KF721", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 施設号, "7213Z", Mn.複保F, StHcd組, 887)
                 Next
                 mae.JIS前07("JISY08KF722", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7213Z", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070211FZ更1(0, "7213Z")
                 kou.J070211FZ更2(0, "7213Z")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070211FZ画.aspx")
         End If

@@ -16,13 +16,17 @@ Partial Public Class JMENU1_K721
             If gLock = 0 Then   'ロックカウントチェックOK
                 '前期取得
                 mae.Open()
+                Try
                 ' Prior-period data is loaded and mae is closed before kou is opened for the
                 ' update.
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7213", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 '更新
                 kou.Open()
+                Try
                 ' The keys are set on kou before the update, because the update call itself
                 ' receives only the form codes.
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
@@ -30,7 +34,9 @@ Partial Public Class JMENU1_K721
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 ' The form code and its Z continuation code are both passed.
                 kou.J070211更(0, "7213", "7213Z")
+                Finally
                 kou.Close()
+                End Try
             End If
             ' Redirect with no second argument ends the response. When 処理2 is checked, the print,
             ' CSV and formula steps below do not run in this request.
@@ -74,23 +80,29 @@ Partial Public Class JMENU1_K721
             If gLock = 0 Then   'ロックカウントチェックOK
                 '前期取得
                 mae.Open()
+                Try
                 ' KF721 is loaded with one call for each index from 1 to 60. KF722 is then loaded
                 ' once with index 0. All these calls share one open connection.
                 For s = 1 To 60
                     mae.JIS前07("JISY08KF721", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, "7214", Mn.複保F, StHcd組, 887)
                 Next
                 mae.JIS前07("JISY08KF722", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7214", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 '更新
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 ' Both update parts run in this order with the same code.
                 kou.J070211F更1(0, "7214")
                 kou.J070211F更2(0, "7214")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070211F画.aspx")
         End If
@@ -160,21 +172,27 @@ Partial Public Class JMENU1_K721
             If gLock = 0 Then   'ロックカウントチェックOK
                 '前期取得
                 mae.Open()
+                Try
                 For s = 1 To 60
                     mae.JIS前07("JISY08KF721", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, "7214Z", Mn.複保F, StHcd組, 887)
                 Next
                 mae.JIS前07("JISY08KF722", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7214Z", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 '更新
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 ' These are the FZ update parts, not the F ones used by the attached sheet.
                 kou.J070211FZ更1(0, "7214Z")
                 kou.J070211FZ更2(0, "7214Z")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070211FZ画.aspx")
         End If
@@ -237,17 +255,23 @@ Partial Public Class JMENU1_K721
             If gLock = 0 Then   'ロックカウントチェックOK
                 '前期取得
                 mae.Open()
+                Try
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7214", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 '更新
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 ' The update uses the main form code and its continuation code 7214Z.
                 kou.J070211更(0, "7214", "7214Z")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070211画.aspx")
         End If
@@ -284,20 +308,26 @@ Partial Public Class JMENU1_K721
             If gLock = 0 Then   'ロックカウントチェックOK
                 '前期取得
                 mae.Open()
+                Try
                 For s = 1 To 60
                     mae.JIS前07("JISY08KF721", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, "7215", Mn.複保F, StHcd組, 887)
                 Next
                 mae.JIS前07("JISY08KF722", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7215", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 '更新
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070211F更1(0, "7215")
                 kou.J070211F更2(0, "7215")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070211F画.aspx")
         End If
@@ -359,20 +389,26 @@ Partial Public Class JMENU1_K721
             If gLock = 0 Then   'ロックカウントチェックOK
                 '前期取得
                 mae.Open()
+                Try
                 For s = 1 To 60
                     mae.JIS前07("JISY08KF721", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, "7215Z", Mn.複保F, StHcd組, 887)
                 Next
                 mae.JIS前07("JISY08KF722", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7215Z", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 '更新
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070211FZ更1(0, "7215Z")
                 kou.J070211FZ更2(0, "7215Z")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070211FZ画.aspx")
         End If
@@ -432,16 +468,22 @@ Partial Public Class JMENU1_K721
             If gLock = 0 Then   'ロックカウントチェックOK
                 '前期取得
                 mae.Open()
+                Try
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7215", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 '更新
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070211更(0, "7215", "7215Z")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070211画.aspx")
         End If
@@ -479,20 +521,26 @@ Partial Public Class JMENU1_K721
             If gLock = 0 Then   'ロックカウントチェックOK
                 '前期取得
                 mae.Open()
+                Try
                 For s = 1 To 60
                     mae.JIS前07("JISY08KF721", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, "7216", Mn.複保F, StHcd組, 887)
                 Next
                 mae.JIS前07("JISY08KF722", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7216", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 '更新
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070211F更1(0, "7216")
                 kou.J070211F更2(0, "7216")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070211F画.aspx")
         End If

@@ -15,15 +15,19 @@ Partial Public Class JMENU1_K721
             ' value leaves stored data untouched.
             If gLock = 0 Then
                 mae.Open()
+                Try
                 ' JISY08KF721 is called once for each index 1 to 60, then JISY08KF722 once with
                 ' index 0. The bounds are fixed here and not read from data.
                 For i = 1 To 60
                     mae.JIS前07("JISY08KF721", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, i, "7216Z", Mn.複保F, StHcd組, 887)
                 Next
                 mae.JIS前07("JISY08KF722", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7216Z", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 '更新
                 kou.Open()
+                Try
                 ' kou gets its context from these fields, so they must be set before 更1 and 更2
                 ' run. 更1 always runs before 更2.
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
@@ -31,7 +35,9 @@ Partial Public Class JMENU1_K721
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070211FZ更1(0, "7216Z")
                 kou.J070211FZ更2(0, "7216Z")
+                Finally
                 kou.Close()
+                End Try
             End If
 
             ' Response.Redirect with its default argument ends the request, so when 処理2 is checked
@@ -112,12 +118,16 @@ Partial Public Class JMENU1_K721
         If 処理2.Checked Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 ' Plain forms carry over with a single JISY08K7 call at index 0, instead of the
                 ' 60-index loop the F and FZ forms use.
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7216", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 '更新
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -125,7 +135,9 @@ Partial Public Class JMENU1_K721
                 ' 7216 and its continuation code 7216Z.
                 kou.J070211更(0, "7216", "7216Z")
 
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070211画.aspx")
         End If
@@ -160,19 +172,25 @@ Partial Public Class JMENU1_K721
         If 処理2.Checked Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 For i = 1 To 60
                     mae.JIS前07("JISY08KF721", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, i, "7217", Mn.複保F, StHcd組, 887)
                 Next
                 mae.JIS前07("JISY08KF722", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7217", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070211F更1(0, "7217")
                 kou.J070211F更2(0, "7217")
+                Finally
                 kou.Close()
+                End Try
             End If
 
             ' The F forms for 7217 and 7218 both redirect to J070211F画.aspx.
@@ -241,19 +259,25 @@ Partial Public Class JMENU1_K721
         If 処理2.Checked Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 For i = 1 To 60
                     mae.JIS前07("JISY08KF721", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, i, "7217Z", Mn.複保F, StHcd組, 887)
                 Next
                 mae.JIS前07("JISY08KF722", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7217Z", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 '更新
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070211FZ更1(0, "7217Z")
                 kou.J070211FZ更2(0, "7217Z")
+                Finally
                 kou.Close()
+                End Try
             End If
 
             Response.Redirect("J070211FZ画.aspx")
@@ -318,16 +342,22 @@ Partial Public Class JMENU1_K721
         If 処理2.Checked Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7217", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 '更新
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070211更(0, "7217", "7217Z")
 
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070211画.aspx")
         End If
@@ -363,19 +393,25 @@ Partial Public Class JMENU1_K721
         If 処理2.Checked Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 For i = 1 To 60
                     mae.JIS前07("JISY08KF721", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, i, "7218", Mn.複保F, StHcd組, 887)
                 Next
                 mae.JIS前07("JISY08KF722", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7218", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070211F更1(0, "7218")
                 kou.J070211F更2(0, "7218")
+                Finally
                 kou.Close()
+                End Try
             End If
 
             Response.Redirect("J070211F画.aspx")
@@ -440,19 +476,25 @@ Partial Public Class JMENU1_K721
         If 処理2.Checked Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 For i = 1 To 60
                     mae.JIS前07("JISY08KF721", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, i, "7218Z", Mn.複保F, StHcd組, 887)
                 Next
                 mae.JIS前07("JISY08KF722", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7218Z", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 '更新
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070211FZ更1(0, "7218Z")
                 kou.J070211FZ更2(0, "7218Z")
+                Finally
                 kou.Close()
+                End Try
             End If
 
             Response.Redirect("J070211FZ画.aspx")
@@ -516,15 +558,21 @@ Partial Public Class JMENU1_K721
         If 処理2.Checked Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7218", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070211更(0, "7218", "7218Z")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070211画.aspx")
         End If

@@ -695,6 +695,7 @@ Partial Public Class JMENU1_K722
             ' stored. Prs_ボタンCtrl enables this button in that state only where g有無f2(29) is 1.
             If gLock = 0 Then
                 mae.Open()
+                Try
 
                 ' The rebuild calls JIS前07 once for each neng from 1 to 36 into JISY08KF721, then
                 ' once more with 0 into JISY08KF722. The kou updates run only after mae is closed,
@@ -704,15 +705,20 @@ Partial Public Class JMENU1_K722
                 Next
 
                 mae.JIS前07("JISY08KF722", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7221", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070221F更1(0, "7221")
                 kou.J070221F更2(0, "7221")
+                Finally
                 kou.Close()
+                End Try
             End If
 
             ' Response.Redirect ends the current response, so in edit mode nothing after this line
@@ -787,17 +793,23 @@ Partial Public Class JMENU1_K722
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 ' The rebuild here is a single JIS前07 call with 0 in place of the neng loop used
                 ' for the 附表.
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7221", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070221更(0, "7221")
+                Finally
                 kou.Close()
+                End Try
             End If
 
             ' In edit mode the redirect ends the response, as in the 附表 handler.

@@ -17,6 +17,7 @@ Partial Public Class JMENU1_K722
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
 
                 ' Annex rebuild: one JISY08KF721 call for each group from 1 to 36, then one
                 ' JISY08KF722 call with group 0, so 37 calls per rebuild.
@@ -24,9 +25,12 @@ Partial Public Class JMENU1_K722
                     Call mae.JIS前07("JISY08KF721", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, i組, "7222", Mn.複保F, StHcd組, 887)
                 Next
                 Call mae.JIS前07("JISY08KF722", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7222", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -34,7 +38,9 @@ Partial Public Class JMENU1_K722
                 ' closed.
                 kou.J070221F更1(0, "7222")
                 kou.J070221F更2(0, "7222")
+                Finally
                 kou.Close()
+                End Try
             End If
             ' Response.Redirect with one argument ends the response, so the print, CSV and PDF
             ' branches below never run when option 2 is chosen. The redirect happens even when
@@ -104,16 +110,22 @@ Partial Public Class JMENU1_K722
             If gLock = 0 Then
 
                 mae.Open()
+                Try
                 ' A single call with group 0, unlike the 36-group loop of the annex.
                 Call mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7222", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070221更(0, "7222")
+                Finally
                 kou.Close()
+                End Try
             End If
             ' Every main form part redirects to the same J070221画.aspx screen, just as every annex
             ' part redirects to J070221F画.aspx.
@@ -150,20 +162,26 @@ Partial Public Class JMENU1_K722
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
 
                 For i組 = 1 To 36
                     Call mae.JIS前07("JISY08KF721", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, i組, "7223", Mn.複保F, StHcd組, 887)
                 Next
                 Call mae.JIS前07("JISY08KF722", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7223", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070221F更1(0, "7223")
                 kou.J070221F更2(0, "7223")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070221F画.aspx")
         End If
@@ -220,15 +238,21 @@ Partial Public Class JMENU1_K722
             If gLock = 0 Then
 
                 mae.Open()
+                Try
                 Call mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7223", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070221更(0, "7223")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070221画.aspx")
         End If
@@ -263,20 +287,26 @@ Partial Public Class JMENU1_K722
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
 
                 For i組 = 1 To 36
                     Call mae.JIS前07("JISY08KF721", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, i組, "7224", Mn.複保F, StHcd組, 887)
                 Next
                 Call mae.JIS前07("JISY08KF722", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7224", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070221F更1(0, "7224")
                 kou.J070221F更2(0, "7224")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070221F画.aspx")
         End If
@@ -333,15 +363,21 @@ Partial Public Class JMENU1_K722
             If gLock = 0 Then
 
                 mae.Open()
+                Try
                 Call mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7224", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070221更(0, "7224")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070221画.aspx")
         End If
@@ -375,20 +411,26 @@ Partial Public Class JMENU1_K722
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
 
                 For i組 = 1 To 36
                     Call mae.JIS前07("JISY08KF721", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, i組, "7225", Mn.複保F, StHcd組, 887)
                 Next
                 Call mae.JIS前07("JISY08KF722", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7225", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070221F更1(0, "7225")
                 kou.J070221F更2(0, "7225")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070221F画.aspx")
         End If
@@ -445,15 +487,21 @@ Partial Public Class JMENU1_K722
             If gLock = 0 Then
 
                 mae.Open()
+                Try
                 Call mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7225", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070221更(0, "7225")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070221画.aspx")
         End If
@@ -487,20 +535,26 @@ Partial Public Class JMENU1_K722
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
 
                 For i組 = 1 To 36
                     Call mae.JIS前07("JISY08KF721", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, i組, "7226", Mn.複保F, StHcd組, 887)
                 Next
                 Call mae.JIS前07("JISY08KF722", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7226", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070221F更1(0, "7226")
                 kou.J070221F更2(0, "7226")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070221F画.aspx")
         End If

@@ -688,16 +688,20 @@ Partial Public Class JMENU1_K731
                 'H26.4.18 JS,KS,KR再移行
 
                 mae.Open()
+                Try
                 ' Calls JISY08KF731 once for each value 1 to 36, then JISY08KF732 once with 0. mae
                 ' is closed before kou is opened.
                 For C1 = 1 To 36
                     mae.JIS前07("JISY08KF731", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, C1, "7311", Mn.複保F, StHcd組, 887)
                 Next
                 mae.JIS前07("JISY08KF732", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7311", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
 
                 kou.Open()
+                Try
 
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
@@ -708,7 +712,9 @@ Partial Public Class JMENU1_K731
                 kou.J070311F更1(0, "7311")
                 kou.J070311F更2(0, "7311")
 
+                Finally
                 kou.Close()
+                End Try
             End If
             ' Response.Redirect ends the request here, so mode 2 never reaches the code below. It
             ' is also reached while locked, which opens the screen without the preparation above.
@@ -782,11 +788,15 @@ Partial Public Class JMENU1_K731
 
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7311", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
 
                 kou.Open()
+                Try
 
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
@@ -794,7 +804,9 @@ Partial Public Class JMENU1_K731
 
                 kou.J070311更(0, "7311")
 
+                Finally
                 kou.Close()
+                End Try
             End If
 
             ' Ends the request here as well, including under lock, when the preparation above is

@@ -16,6 +16,7 @@ Partial Public Class JMENU1_K731
             If gLock = 0 Then
                 '前処理
                 mae.Open()
+                Try
                 ' The 731 step runs once for each index from 1 to 36, then the 732 step runs once
                 ' with index 0. All of these calls share one open mae. Every annex handler keeps
                 ' this same count and order.
@@ -23,10 +24,13 @@ Partial Public Class JMENU1_K731
                     mae.JIS前07("JISY08KF731", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, I, "7312", Mn.複保F, StHcd組, 887)
                 Next
                 mae.JIS前07("JISY08KF732", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7312", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 '更新処理1
                 kou.Open()
+                Try
                 ' The update calls pass only 0 and the sheet code, so the year, prefecture and
                 ' insurer reach kou through these fields. They are set after Open and before the
                 ' calls.
@@ -35,7 +39,9 @@ Partial Public Class JMENU1_K731
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070311F更1(0, "7312")
                 kou.J070311F更2(0, "7312")
+                Finally
                 kou.Close()
+                End Try
             End If
             ' Response.Redirect ends the request here, so when 処理2 is chosen nothing below it
             ' runs. The redirect also happens when gLock is not 0, which opens the annex edit
@@ -109,16 +115,22 @@ Partial Public Class JMENU1_K731
             If gLock = 0 Then
                 '前処理
                 mae.Open()
+                Try
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7312", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 '更新処理1
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070311更(0, "7312")
+                Finally
                 kou.Close()
+                End Try
             End If
             ' As with the annex, this redirect ends the request and also runs when gLock is not 0.
             Response.Redirect("J070311画.aspx")
@@ -155,20 +167,26 @@ Partial Public Class JMENU1_K731
             If gLock = 0 Then
                 '前処理
                 mae.Open()
+                Try
                 For I = 1 To 36
                     mae.JIS前07("JISY08KF731", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, I, "7313", Mn.複保F, StHcd組, 887)
                 Next
                 mae.JIS前07("JISY08KF732", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7313", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 '更新処理1
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070311F更1(0, "7313")
                 kou.J070311F更2(0, "7313")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070311F画.aspx")
         End If
@@ -225,16 +243,22 @@ Partial Public Class JMENU1_K731
             If gLock = 0 Then
                 '前処理
                 mae.Open()
+                Try
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7313", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 '更新処理1
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070311更(0, "7313")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070311画.aspx")
         End If
@@ -268,20 +292,26 @@ Partial Public Class JMENU1_K731
             If gLock = 0 Then
                 '前処理
                 mae.Open()
+                Try
                 For I = 1 To 36
                     mae.JIS前07("JISY08KF731", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, I, "7314", Mn.複保F, StHcd組, 887)
                 Next
                 mae.JIS前07("JISY08KF732", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7314", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 '更新処理1
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070311F更1(0, "7314")
                 kou.J070311F更2(0, "7314")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070311F画.aspx")
         End If
@@ -338,16 +368,22 @@ Partial Public Class JMENU1_K731
             If gLock = 0 Then
                 '前処理
                 mae.Open()
+                Try
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7314", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 '更新処理1
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070311更(0, "7314")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070311画.aspx")
         End If
@@ -381,20 +417,26 @@ Partial Public Class JMENU1_K731
             If gLock = 0 Then
                 '前処理
                 mae.Open()
+                Try
                 For I = 1 To 36
                     mae.JIS前07("JISY08KF731", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, I, "7315", Mn.複保F, StHcd組, 887)
                 Next
                 mae.JIS前07("JISY08KF732", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7315", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 '更新処理1
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070311F更1(0, "7315")
                 kou.J070311F更2(0, "7315")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070311F画.aspx")
         End If
@@ -451,16 +493,22 @@ Partial Public Class JMENU1_K731
             If gLock = 0 Then
                 '前処理
                 mae.Open()
+                Try
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7315", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 '更新処理1
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070311更(0, "7315")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070311画.aspx")
         End If
@@ -495,20 +543,26 @@ Partial Public Class JMENU1_K731
             If gLock = 0 Then
                 '前処理
                 mae.Open()
+                Try
                 For I = 1 To 36
                     mae.JIS前07("JISY08KF731", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, I, "7316", Mn.複保F, StHcd組, 887)
                 Next
                 mae.JIS前07("JISY08KF732", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7316", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 '更新処理1
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070311F更1(0, "7316")
                 kou.J070311F更2(0, "7316")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070311F画.aspx")
         End If

@@ -14,11 +14,15 @@ Partial Public Class JMENU1_K731
         If 処理2.Checked = True Then
             If gLock = 0 Then '権限あり
                 mae.Open()
+                Try
                 ' Main-sheet aggregation makes a single JISY08K7 call with index 0, in contrast to
                 ' the 36-step loop of the annex.
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7316", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 ' J070311更 receives only 0 and the sheet code, so the year, prefecture and insurer
                 ' number reach it through these fields. They must be set after Open and before the
                 ' call.
@@ -26,7 +30,9 @@ Partial Public Class JMENU1_K731
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070311更(0, "7316")
+                Finally
                 kou.Close()
+                End Try
             End If
             ' Response.Redirect ends the response here, so when 処理2 is checked the print, CSV and
             ' PDF branches below never run. The redirect also happens when gLock is not 0, and
@@ -70,20 +76,26 @@ Partial Public Class JMENU1_K731
         If 処理2.Checked = True Then
             If gLock = 0 Then '権限あり
                 mae.Open()
+                Try
                 ' This makes one call per index from 1 to 36. JISY08KF732 then runs once with
                 ' index 0. Both calls use this sheet's code.
                 For i = 1 To 36 '後期高齢者支援金等の０．０１を除く
                     mae.JIS前07("JISY08KF731", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, i, "7317", Mn.複保F, StHcd組, 887)
                 Next
                 mae.JIS前07("JISY08KF732", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7317", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070311F更1(0, "7317")
                 kou.J070311F更2(0, "7317")
+                Finally
                 kou.Close()
+                End Try
             End If
             ' Annex aggregation for every sheet goes to J070311F画.aspx, and main-sheet aggregation
             ' goes to J070311画.aspx.
@@ -139,14 +151,20 @@ Partial Public Class JMENU1_K731
         If 処理2.Checked = True Then
             If gLock = 0 Then '権限あり
                 mae.Open()
+                Try
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7317", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070311更(0, "7317")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070311画.aspx")
         End If
@@ -176,18 +194,24 @@ Partial Public Class JMENU1_K731
         If 処理2.Checked = True Then
             If gLock = 0 Then '権限あり
                 mae.Open()
+                Try
                 For i = 1 To 36 '後期高齢者支援金等の０．０１を除く
                     mae.JIS前07("JISY08KF731", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, i, "7318", Mn.複保F, StHcd組, 887)
                 Next
                 mae.JIS前07("JISY08KF732", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7318", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070311F更1(0, "7318")
                 kou.J070311F更2(0, "7318")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070311F画.aspx")
         End If
@@ -239,14 +263,20 @@ Partial Public Class JMENU1_K731
         If 処理2.Checked = True Then
             If gLock = 0 Then '権限あり
                 mae.Open()
+                Try
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7318", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070311更(0, "7318")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070311画.aspx")
         End If
@@ -275,18 +305,24 @@ Partial Public Class JMENU1_K731
         If 処理2.Checked = True Then
             If gLock = 0 Then '権限あり
                 mae.Open()
+                Try
                 For i = 1 To 36 '後期高齢者支援金等の０．０１を除く
                     mae.JIS前07("JISY08KF731", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, i, "7319", Mn.複保F, StHcd組, 887)
                 Next
                 mae.JIS前07("JISY08KF732", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7319", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070311F更1(0, "7319")
                 kou.J070311F更2(0, "7319")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070311F画.aspx")
         End If
@@ -338,14 +374,20 @@ Partial Public Class JMENU1_K731
         If 処理2.Checked = True Then
             If gLock = 0 Then '権限あり
                 mae.Open()
+                Try
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7319", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070311更(0, "7319")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070311画.aspx")
         End If
@@ -377,18 +419,24 @@ Partial Public Class JMENU1_K731
         If 処理2.Checked = True Then
             If gLock = 0 Then '権限あり
                 mae.Open()
+                Try
                 For i = 1 To 36 '後期高齢者支援金等の０．０１を除く
                     mae.JIS前07("JISY08KF731", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, i, "731A", Mn.複保F, StHcd組, 887)
                 Next
                 mae.JIS前07("JISY08KF732", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "731A", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070311F更1(0, "731A")
                 kou.J070311F更2(0, "731A")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070311F画.aspx")
         End If
@@ -440,14 +488,20 @@ Partial Public Class JMENU1_K731
         If 処理2.Checked = True Then
             If gLock = 0 Then '権限あり
                 mae.Open()
+                Try
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "731A", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070311更(0, "731A")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070311画.aspx")
         End If

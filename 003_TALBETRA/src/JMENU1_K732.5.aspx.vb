@@ -442,16 +442,22 @@ Partial Public Class JMENU1_K732
         If 処理2.Checked Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 For ix = 1 To 36
                     mae.JIS前07("JISY08KF731", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, ix, "7321", Mn.複保F, StHcd組, (400 + 487))
                 Next
                 mae.JIS前07("JISY08KF732", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7321", Mn.複保F, StHcd組, (400 + 487))
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ : kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ : kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070321F更1(0, "7321")
                 kou.J070321F更2(0, "7321")
+                Finally
                 kou.Close()
+                End Try
 
             End If
             ' Response.Redirect ends the response, so nothing after it in this handler runs in
@@ -502,12 +508,18 @@ Partial Public Class JMENU1_K732
         If 処理2.Checked Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7321", Mn.複保F, StHcd組, (400 + 487))
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ : kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ : kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070321更(0, "7321")
+                Finally
                 kou.Close()
+                End Try
 
             End If
             Call Response.Redirect("J070321画.aspx")

@@ -23,6 +23,7 @@ Partial Public Class JMENU1_K732
             ' and the entry screen opens on the data already there.
             If gLock = 0 Then     'スタートフラグ＝０の場合初期処理を起動する
                 mae.Open()
+                Try
                 ' The preparation call runs once for each index from 1 to 36, then once more for
                 ' JISY08KF732 with index 0. One preparation therefore issues 37 calls, in this
                 ' order.
@@ -32,8 +33,11 @@ Partial Public Class JMENU1_K732
                 mae.JIS前07("JISY08KF732", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7322", Mn.複保F, StHcd組, 887)
                 ' Preparation is closed before the update object is opened, so only one of the two
                 ' is open at a time.
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 ' Fiscal year, prefecture and insurer must be set on the update object before the
                 ' updates run, because the updates receive only index 0 and the form code.
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
@@ -41,7 +45,9 @@ Partial Public Class JMENU1_K732
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070321F更1(0, "7322")
                 kou.J070321F更2(0, "7322")
+                Finally
                 kou.Close()
+                End Try
             End If
             ' Redirect ends the request here, so the print, CSV and PDF branches below never run
             ' when entry is chosen. Everything the entry screen needs must be prepared above this
@@ -126,17 +132,23 @@ Partial Public Class JMENU1_K732
         If 処理2.Checked = True Then
             If gLock = 0 Then     'スタートフラグ＝０の場合初期処理を起動する
                 mae.Open()
+                Try
                 ' The main form needs only one preparation call, with index 0. It also uses its
                 ' own update, J070321更, in place of the two annex updates.
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7322", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070321更(0, "7322")
+                Finally
                 kou.Close()
+                End Try
             End If
             ' As with the annex entry, this redirect ends the request before any later branch
             ' runs.
@@ -180,19 +192,25 @@ Partial Public Class JMENU1_K732
         If 処理2.Checked = True Then
             If gLock = 0 Then     'スタートフラグ＝０の場合初期処理を起動する
                 mae.Open()
+                Try
                 For i = 1 To 36
                     mae.JIS前07("JISY08KF731", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, i, "7323", Mn.複保F, StHcd組, 887)
                 Next
                 mae.JIS前07("JISY08KF732", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7323", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070321F更1(0, "7323")
                 kou.J070321F更2(0, "7323")
+                Finally
                 kou.Close()
+                End Try
             End If
             ' Annex forms 7322 to 7326 all open this same entry screen, which is distinguished
             ' only by the form code stored during preparation.
@@ -255,15 +273,21 @@ Partial Public Class JMENU1_K732
         If 処理2.Checked = True Then
             If gLock = 0 Then     'スタートフラグ＝０の場合初期処理を起動する
                 mae.Open()
+                Try
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7323", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070321更(0, "7323")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070321画.aspx")
         End If
@@ -300,19 +324,25 @@ Partial Public Class JMENU1_K732
         If 処理2.Checked = True Then
             If gLock = 0 Then     'スタートフラグ＝０の場合初期処理を起動する
                 mae.Open()
+                Try
                 For i = 1 To 36
                     mae.JIS前07("JISY08KF731", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, i, "7324", Mn.複保F, StHcd組, 887)
                 Next
                 mae.JIS前07("JISY08KF732", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7324", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070321F更1(0, "7324")
                 kou.J070321F更2(0, "7324")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070321F画.aspx")
         End If
@@ -372,15 +402,21 @@ Partial Public Class JMENU1_K732
         If 処理2.Checked = True Then
             If gLock = 0 Then     'スタートフラグ＝０の場合初期処理を起動する
                 mae.Open()
+                Try
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7324", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070321更(0, "7324")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070321画.aspx")
         End If
@@ -417,19 +453,25 @@ Partial Public Class JMENU1_K732
         If 処理2.Checked = True Then
             If gLock = 0 Then     'スタートフラグ＝０の場合初期処理を起動する
                 mae.Open()
+                Try
                 For i = 1 To 36
                     mae.JIS前07("JISY08KF731", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, i, "7325", Mn.複保F, StHcd組, 887)
                 Next
                 mae.JIS前07("JISY08KF732", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7325", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070321F更1(0, "7325")
                 kou.J070321F更2(0, "7325")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070321F画.aspx")
         End If
@@ -489,15 +531,21 @@ Partial Public Class JMENU1_K732
         If 処理2.Checked = True Then
             If gLock = 0 Then     'スタートフラグ＝０の場合初期処理を起動する
                 mae.Open()
+                Try
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7325", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070321更(0, "7325")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070321画.aspx")
         End If
@@ -535,19 +583,25 @@ Partial Public Class JMENU1_K732
         If 処理2.Checked = True Then
             If gLock = 0 Then     'スタートフラグ＝０の場合初期処理を起動する
                 mae.Open()
+                Try
                 For i = 1 To 36
                     mae.JIS前07("JISY08KF731", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, i, "7326", Mn.複保F, StHcd組, 887)
                 Next
                 mae.JIS前07("JISY08KF732", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7326", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070321F更1(0, "7326")
                 kou.J070321F更2(0, "7326")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070321F画.aspx")
         End If

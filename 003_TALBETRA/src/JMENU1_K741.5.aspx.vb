@@ -645,22 +645,28 @@ Partial Public Class JMENU1_K741
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 ' JISY08KF741 is prepared once for each number from 1 to 36, then JISY08KF742 once
                 ' with 0. Every call uses the same insurer range, StHcd組 to 887, and the 複保F flag.
                 For INum = 1 To 36
                     mae.JIS前07("JISY08KF741", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, INum, "7411", Mn.複保F, StHcd組, 887)
                 Next
                 mae.JIS前07("JISY08KF742", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7411", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 ' The update steps run after mae is closed, and they take the year, prefecture and
                 ' insurer from this page before running.
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070411F更1(0, "7411")
                 kou.J070411F更2(0, "7411")
+                Finally
                 kou.Close()
+                End Try
             End If
             ' Response.Redirect ends the request by default, so in 処理2 none of the print, CSV or
             ' PDF steps below run.
@@ -721,14 +727,20 @@ Partial Public Class JMENU1_K741
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7411", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070411更(0, "7411")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070411画.aspx")
         End If

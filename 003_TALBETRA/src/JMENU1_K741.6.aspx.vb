@@ -30,6 +30,7 @@ Partial Public Class JMENU1_K741
 
                 '前情報作成
                 mae.Open()
+                Try
                 '''入力項目名
                 '''JISY08KF741--繰戻控除を行う事業所の，同意特定の離職をした旨の記載都道府県番号
                 '''JISY08KF742--繰戻控除を行う事業所の，同意特定の離職をした旨の記載保険者番号
@@ -42,8 +43,11 @@ Partial Public Class JMENU1_K741
                     mae.JIS前07("JISY08KF741", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, i, "7412", Mn.複保F, StHcd組, 887)
                 Next
                 mae.JIS前07("JISY08KF742", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7412", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 ' The update methods receive only a processing mode and a form code, so year,
                 ' prefecture and insurer number must be set on kou before J070411F更1 and
                 ' J070411F更2 are called.
@@ -54,7 +58,9 @@ Partial Public Class JMENU1_K741
                 kou.J070411F更1(0, "7412")       '受払データ更新
                 '処理区分="0" 様式名="7412"
                 kou.J070411F更2(0, "7412")       '年度末更新
+                Finally
                 kou.Close()
+                End Try
             End If
             ' Response.Redirect with only a URL ends the response at this point. When 処理2 is
             ' checked, none of the print, CSV or PDF branches below run, so any step the input
@@ -141,16 +147,22 @@ Partial Public Class JMENU1_K741
             If gLock = 0 Then   '対象処理年度が新年度でない場合
                 '前情報作成
                 mae.Open()
+                Try
                 ' Only one item is prepared here, always with index 0.
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7412", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 ' Only the receipt and payment update runs; the plain form has no year-end update.
                 kou.J070411更(0, "7412")       '受払データ更新
+                Finally
                 kou.Close()
+                End Try
             End If
             ' Ends the response, so nothing below runs in input mode.
             Response.Redirect("J070411画.aspx")
@@ -194,6 +206,7 @@ Partial Public Class JMENU1_K741
 
                 '前情報作成
                 mae.Open()
+                Try
                 '''入力項目名
                 '''JISY08KF741--繰戻控除を行う事業所の，同意特定の離職をした旨の記載都道府県番号
                 '''JISY08KF742--繰戻控除を行う事業所の，同意特定の離職をした旨の記載保険者番号
@@ -203,8 +216,11 @@ Partial Public Class JMENU1_K741
                     mae.JIS前07("JISY08KF741", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, i, "7413", Mn.複保F, StHcd組, 887)
                 Next
                 mae.JIS前07("JISY08KF742", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7413", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -212,7 +228,9 @@ Partial Public Class JMENU1_K741
                 kou.J070411F更1(0, "7413")       '受払データ更新
                 '処理区分="0" 様式名="7413"
                 kou.J070411F更2(0, "7413")       '年度末更新
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070411F画.aspx")
         End If
@@ -283,14 +301,20 @@ Partial Public Class JMENU1_K741
             If gLock = 0 Then   '対象処理年度が新年度でない場合
                 '前情報作成
                 mae.Open()
+                Try
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7413", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070411更(0, "7413")       '受払データ更新
+                Finally
                 kou.Close()
+                End Try
             End If
             ' Ends the response, so nothing below runs in input mode.
             Response.Redirect("J070411画.aspx")
@@ -330,6 +354,7 @@ Partial Public Class JMENU1_K741
 
                 '前情報作成
                 mae.Open()
+                Try
                 '''入力項目名
                 '''JISY08KF741--繰戻控除を行う事業所の，同意特定の離職をした旨の記載都道府県番号
                 '''JISY08KF742--繰戻控除を行う事業所の，同意特定の離職をした旨の記載保険者番号
@@ -339,8 +364,11 @@ Partial Public Class JMENU1_K741
                     mae.JIS前07("JISY08KF741", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, i, "7414", Mn.複保F, StHcd組, 887)
                 Next
                 mae.JIS前07("JISY08KF742", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7414", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -348,7 +376,9 @@ Partial Public Class JMENU1_K741
                 kou.J070411F更1(0, "7414")       '受払データ更新
                 '処理区分="0" 様式名="7414"
                 kou.J070411F更2(0, "7414")       '年度末更新
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070411F画.aspx")
         End If
@@ -418,14 +448,20 @@ Partial Public Class JMENU1_K741
             If gLock = 0 Then   '対象処理年度が新年度でない場合
                 '前情報作成
                 mae.Open()
+                Try
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7414", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070411更(0, "7414")       '受払データ更新
+                Finally
                 kou.Close()
+                End Try
             End If
 
             Response.Redirect("J070411画.aspx")
@@ -465,6 +501,7 @@ Partial Public Class JMENU1_K741
 
                 '前情報作成
                 mae.Open()
+                Try
                 '''入力項目名
                 '''JISY08KF741--繰戻控除を行う事業所の，同意特定の離職をした旨の記載都道府県番号
                 '''JISY08KF742--繰戻控除を行う事業所の，同意特定の離職をした旨の記載保険者番号
@@ -474,8 +511,11 @@ Partial Public Class JMENU1_K741
                     mae.JIS前07("JISY08KF741", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, i, "7415", Mn.複保F, StHcd組, 887)
                 Next
                 mae.JIS前07("JISY08KF742", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7415", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -483,7 +523,9 @@ Partial Public Class JMENU1_K741
                 kou.J070411F更1(0, "7415")       '受払データ更新
                 '処理区分="0" 様式名="7415"
                 kou.J070411F更2(0, "7415")       '年度末更新
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070411F画.aspx")
         End If
@@ -553,14 +595,20 @@ Partial Public Class JMENU1_K741
             If gLock = 0 Then   '対象処理年度が新年度でない場合
                 '前情報作成
                 mae.Open()
+                Try
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7415", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070411更(0, "7415")       '受払データ更新
+                Finally
                 kou.Close()
+                End Try
             End If
 
             Response.Redirect("J070411画.aspx")
@@ -600,6 +648,7 @@ Partial Public Class JMENU1_K741
 
                 '前情報作成
                 mae.Open()
+                Try
                 '''入力項目名
                 '''JISY08KF741--繰戻控除を行う事業所の，同意特定の離職をした旨の記載都道府県番号
                 '''JISY08KF742--繰戻控除を行う事業所の，同意特定の離職をした旨の記載保険者番号
@@ -609,8 +658,11 @@ Partial Public Class JMENU1_K741
                     mae.JIS前07("JISY08KF741", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, i, "7416", Mn.複保F, StHcd組, 887)
                 Next
                 mae.JIS前07("JISY08KF742", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7416", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -618,7 +670,9 @@ Partial Public Class JMENU1_K741
                 kou.J070411F更1(0, "7416")       '受払データ更新
                 '処理区分="0" 様式名="7416"
                 kou.J070411F更2(0, "7416")       '年度末更新
+                Finally
                 kou.Close()
+                End Try
             End If
             ' Ends the response, so nothing below runs in input mode.
             Response.Redirect("J070411F画.aspx")

@@ -13,17 +13,23 @@ Partial Public Class JMENU1_K741
 
                 '前処理
                 mae.Open()
+                Try
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7416", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 '更新処理
                 kou.Open()
+                Try
                 ' kou takes the year, prefecture number and insurer number as fields, so they are
                 ' set after Open and before the update call.
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070411更(0, "7416")
+                Finally
                 kou.Close()
+                End Try
             End If
 
             ' Response.Redirect ends the request here, so when 処理2 is checked none of the print,
@@ -59,6 +65,7 @@ Partial Public Class JMENU1_K741
 
                 '前処理
                 mae.Open()
+                Try
                 ' Runs JISY08KF741 36 times, with s = 1 to 36 as the fifth argument, then
                 ' JISY08KF742 once with 0. Keep the loop before the single call. The plain handler
                 ' of the same form runs JISY08K7 once instead.
@@ -67,9 +74,12 @@ Partial Public Class JMENU1_K741
                 Next
 
                 mae.JIS前07("JISY08KF742", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7417", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 '更新処理
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -77,7 +87,9 @@ Partial Public Class JMENU1_K741
                 ' insurer numbers already set.
                 kou.J070411F更1(0, "7417")
                 kou.J070411F更2(0, "7417")
+                Finally
                 kou.Close()
+                End Try
             End If
 
             Response.Redirect("J070411F画.aspx")
@@ -133,15 +145,21 @@ Partial Public Class JMENU1_K741
 
                 '前処理
                 mae.Open()
+                Try
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7417", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 '更新処理
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070411更(0, "7417")
+                Finally
                 kou.Close()
+                End Try
             End If
 
             Response.Redirect("J070411画.aspx")
@@ -168,20 +186,26 @@ Partial Public Class JMENU1_K741
 
                 '前処理
                 mae.Open()
+                Try
                 For s = 1 To 36
                     mae.JIS前07("JISY08KF741", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, "7418", Mn.複保F, StHcd組, 887)
                 Next
 
                 mae.JIS前07("JISY08KF742", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7418", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 '更新処理
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070411F更1(0, "7418")
                 kou.J070411F更2(0, "7418")
+                Finally
                 kou.Close()
+                End Try
             End If
 
             Response.Redirect("J070411F画.aspx")
@@ -231,15 +255,21 @@ Partial Public Class JMENU1_K741
 
                 '前処理
                 mae.Open()
+                Try
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7418", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 '更新処理
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070411更(0, "7418")
+                Finally
                 kou.Close()
+                End Try
             End If
 
             Response.Redirect("J070411画.aspx")
@@ -266,20 +296,26 @@ Partial Public Class JMENU1_K741
 
                 '前処理
                 mae.Open()
+                Try
                 For s = 1 To 36
                     mae.JIS前07("JISY08KF741", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, "7419", Mn.複保F, StHcd組, 887)
                 Next
 
                 mae.JIS前07("JISY08KF742", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7419", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 '更新処理
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070411F更1(0, "7419")
                 kou.J070411F更2(0, "7419")
+                Finally
                 kou.Close()
+                End Try
             End If
 
             Response.Redirect("J070411F画.aspx")
@@ -329,15 +365,21 @@ Partial Public Class JMENU1_K741
 
                 '前処理
                 mae.Open()
+                Try
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7419", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 '更新処理
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070411更(0, "7419")
+                Finally
                 kou.Close()
+                End Try
             End If
 
             Response.Redirect("J070411画.aspx")
@@ -364,20 +406,26 @@ Partial Public Class JMENU1_K741
 
                 '前処理
                 mae.Open()
+                Try
                 For s = 1 To 36
                     mae.JIS前07("JISY08KF741", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, "741A", Mn.複保F, StHcd組, 887)
                 Next
 
                 mae.JIS前07("JISY08KF742", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "741A", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 '更新処理
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070411F更1(0, "741A")
                 kou.J070411F更2(0, "741A")
+                Finally
                 kou.Close()
+                End Try
             End If
 
             Response.Redirect("J070411F画.aspx")
@@ -427,15 +475,21 @@ Partial Public Class JMENU1_K741
 
                 '前処理
                 mae.Open()
+                Try
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "741A", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 '更新処理
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070411更(0, "741A")
+                Finally
                 kou.Close()
+                End Try
             End If
 
             Response.Redirect("J070411画.aspx")

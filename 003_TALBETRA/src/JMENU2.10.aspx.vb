@@ -22,6 +22,7 @@ Partial Public Class JMENU2
             If gLock = 0 Then
                 '前処理
                 mae.Open()
+                Try
                 ' Runs one pass per index, wMI 1 to 60, under the 11A key. A single pass with
                 ' index 0 under the 12A key follows.
                 For wMI = 1 To 60
@@ -30,17 +31,22 @@ Partial Public Class JMENU2
 
                 '2019.11　計1824　ﾕｰｻﾞは一旦固定
                 mae.JIS前("JISY08F12A", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市)
+                Finally
                 mae.Close()
+                End Try
 
                 ' mae is closed before kou opens. The update calls take only 0 as an argument, so
                 ' kou must receive the year and both numbers as properties before they run.
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J07015F更1(0)
                 kou.J07015F更2(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             ' Runs whether or not gLock skipped the preparation. Response.Redirect ends the
             ' request here, so none of the print, CSV or PDF branches below run.
@@ -112,16 +118,22 @@ Partial Public Class JMENU2
             If gLock = 0 Then
                 '前処理
                 mae.Open()
+                Try
                 '2019.11　計1824　ﾕｰｻﾞは一旦固定
                 mae.JIS前("JISY082", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J07015更(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J07015画.aspx")
         End If
@@ -159,21 +171,27 @@ Partial Public Class JMENU2
             If gLock = 0 Then
                 '前処理
                 mae.Open()
+                Try
                 For wMI = 1 To 60
                     mae.JIS前("JISY08F11B", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, wMI, Mn.複保F, 1, EdHcd市)
                 Next
 
                 '2019.11　計1824　ﾕｰｻﾞは一旦固定
                 mae.JIS前("JISY08F12B", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J07016F更1(0)
                 kou.J07016F更2(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J07016F画.aspx")
         End If
@@ -232,16 +250,22 @@ Partial Public Class JMENU2
             If gLock = 0 Then
                 '前処理
                 mae.Open()
+                Try
                 '2019.11　計1824　ﾕｰｻﾞは一旦固定
                 mae.JIS前("JISY083", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J07016更(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J07016画.aspx")
         End If
@@ -279,21 +303,27 @@ Partial Public Class JMENU2
             If gLock = 0 Then
                 '前処理
                 mae.Open()
+                Try
                 For wMI = 1 To 60
                     mae.JIS前("JISY08F221", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, wMI, Mn.複保F, 1, 887)
                 Next
 
                 '2019.11　計1824　ﾕｰｻﾞは一旦固定
                 mae.JIS前("JISY08F222", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J07021F更1(0)
                 kou.J07021F更2(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J07021F画.aspx")
         End If
@@ -355,21 +385,27 @@ Partial Public Class JMENU2
             If gLock = 0 Then
                 '前処理
                 mae.Open()
+                Try
                 For wMI = 1 To 60
                     mae.JIS前("JISY08F21F", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, wMI, Mn.複保F, 1, 887)
                 Next
 
                 '2019.11　計1824　ﾕｰｻﾞは一旦固定
                 mae.JIS前("JISY08F22F", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J07021FZ更1(0)
                 kou.J07021FZ更2(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J07021FZ画.aspx")
         End If
@@ -429,17 +465,23 @@ Partial Public Class JMENU2
             If gLock = 0 Then
                 '前処理
                 mae.Open()
+                Try
                 '2019.11　計1824　ﾕｰｻﾞは一旦固定
                 mae.JIS前("JISY0812", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, 887)
 
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J07021更(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J07021画.aspx")
         End If
@@ -537,6 +579,7 @@ Partial Public Class JMENU2
             If gLock = 0 Then
                 '前処理
                 mae.Open()
+                Try
                 ' This form runs only 36 indexed passes, not 60. Keep the bound in step with the
                 ' form's layout if it changes.
                 For wMI = 1 To 36
@@ -544,15 +587,20 @@ Partial Public Class JMENU2
                 Next
 
                 mae.JIS前("JISY08F22C", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J07022F更1(0)
                 kou.J07022F更2(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J07022F画.aspx")
         End If
@@ -611,15 +659,21 @@ Partial Public Class JMENU2
             If gLock = 0 Then
                 '前処理
                 mae.Open()
+                Try
                 mae.JIS前("JISY0812A", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J07022更(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J07022画.aspx")
         End If

@@ -10,18 +10,24 @@ Partial Public Class JMENU2
         If 処理2.Checked Then  '前処理
             If gLock = 0 Then
                 mae.Open()   '事業データマスタ
+                Try
                 ' The last argument must match the one passed to jan.JS印 in the print branch.
                 ' Forms 7-3(1) and 7-3(2) pass 887, while forms 7-3(3) to 7-3(5) pass EdHcd市.
                 mae.JIS前("JISY0813", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 ' The master step is closed before kou opens. kou's year and codes are set before
                 ' the update call because the call takes only a flag.
                 kou.J07031更(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             ' Response.Redirect ends the response here, so the print, CSV and PDF checks below
             ' never run when 処理2 is checked. When gLock is not 0, preparation is skipped and the
@@ -103,6 +109,7 @@ Partial Public Class JMENU2
         If 処理2.Checked Then  '前処理
             If gLock = 0 Then
                 mae.Open()   '事業データマスタ
+                Try
                 For s = 1 To 36
                     ' JIS前 runs once for each s from 1 to 36, then once more below for the second
                     ' set with 0. If the loop bound changes, the kou.J07032F更1 and 更2 steps still
@@ -110,14 +117,19 @@ Partial Public Class JMENU2
                     mae.JIS前("JISY08F111", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, Mn.複保F, 1, 887)
                 Next
                 mae.JIS前("JISY08F112", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J07032F更1(0)
                 kou.J07032F更2(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J07032F画.aspx")
         End If
@@ -171,14 +183,20 @@ Partial Public Class JMENU2
         If 処理2.Checked Then  '前処理
             If gLock = 0 Then
                 mae.Open()   '事業データマスタ
+                Try
                 mae.JIS前("JISY08A", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J07032更(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J07032画.aspx")
         End If
@@ -241,20 +259,26 @@ Partial Public Class JMENU2
         If 処理2.Checked Then  '前処理
             If gLock = 0 Then
                 mae.Open()   '事業データマスタ
+                Try
                 For s = 1 To 36
                     ' The same 36-pass loop as the 7-3(2) 附表, but with EdHcd市 as the last
                     ' argument. The print branch below must pass the same value.
                     mae.JIS前("JISY08F31C", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, Mn.複保F, 1, EdHcd市)
                 Next
                 mae.JIS前("JISY08F32C", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J07033F更1(0)
                 kou.J07033F更2(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J07033F画.aspx")
         End If
@@ -302,14 +326,20 @@ Partial Public Class JMENU2
         If 処理2.Checked Then  '前処理
             If gLock = 0 Then
                 mae.Open()   '事業データマスタ
+                Try
                 mae.JIS前("JISY0932", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J07033更(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J07033画.aspx")
         End If
@@ -336,18 +366,24 @@ Partial Public Class JMENU2
         If 処理2.Checked Then  '前処理
             If gLock = 0 Then
                 mae.Open()   '事業データマスタ
+                Try
                 For s = 1 To 36
                     mae.JIS前("JISY08F31D", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, Mn.複保F, 1, EdHcd市)
                 Next
                 mae.JIS前("JISY08F32D", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J07034F更1(0)
                 kou.J07034F更2(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J07034F画.aspx")
         End If
@@ -395,14 +431,20 @@ Partial Public Class JMENU2
         If 処理2.Checked Then  '前処理
             If gLock = 0 Then
                 mae.Open()   '事業データマスタ
+                Try
                 mae.JIS前("JISY0933", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J07034更(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J07034画.aspx")
         End If
@@ -429,18 +471,24 @@ Partial Public Class JMENU2
         If 処理2.Checked Then  '前処理
             If gLock = 0 Then
                 mae.Open()   '事業データマスタ
+                Try
                 For s = 1 To 36
                     mae.JIS前("JISY08F31A", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, Mn.複保F, 1, EdHcd市)
                 Next
                 mae.JIS前("JISY08F32A", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J07035F更1(0)
                 kou.J07035F更2(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J07035F画.aspx")
         End If
@@ -488,14 +536,20 @@ Partial Public Class JMENU2
         If 処理2.Checked Then  '前処理
             If gLock = 0 Then
                 mae.Open()   '事業データマスタ
+                Try
                 mae.JIS前("JISY0823", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J07035更(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J07035画.aspx")
         End If

@@ -10,17 +10,23 @@ Partial Public Class JMENU2
             ' edit page opens on the data already stored.
             If gLock = 0 Then
                 mae.Open()
+                Try
                 Call mae.JIS前("JISY0834", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市)
+                Finally
                 mae.Close()
+                End Try
 
                 ' kou gets the same year and number fields that mae.JIS前 received, and they are
                 ' set before the update call.
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 Call kou.J07046更(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             ' Response.Redirect ends the response here, so no print, CSV or PDF step below runs
             ' after an edit choice.
@@ -52,6 +58,7 @@ Partial Public Class JMENU2
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 s = 1
                 ' The s values run 1–9, 16–24, 31–39 and 46–54. That is four blocks of nine, 36
                 ' calls, and 10–15, 25–30 and 40–45 are never passed. Do...Loop Until tests after
@@ -78,15 +85,20 @@ Partial Public Class JMENU2
                 ' The F12 call comes only after every F11 call and passes s = 0, like the
                 ' single-call forms.
                 Call mae.JIS前("JISY09F12", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 Call kou.J0801F更1(0)
                 Call kou.J0801F更2(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J0801F画.aspx")
         End If
@@ -138,15 +150,21 @@ Partial Public Class JMENU2
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 Call mae.JIS前("JISY091", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 Call kou.J0801更(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J0801画.aspx")
         End If
@@ -172,6 +190,7 @@ Partial Public Class JMENU2
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 s = 1
                 ' These are the same four blocks of nine as in 様080100F, 36 calls in all.
                 Do
@@ -194,15 +213,20 @@ Partial Public Class JMENU2
                     s += 1
                 Loop Until s > 54
                 Call mae.JIS前("JISY09F22", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 Call kou.J08021F更1(0)
                 Call kou.J08021F更2(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J08021F画.aspx")
         End If
@@ -252,6 +276,7 @@ Partial Public Class JMENU2
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 s = 1
                 ' These are the same four blocks of nine, with the loop calling JIS前08 and the
                 ' closing F22B call using JIS前.
@@ -275,15 +300,20 @@ Partial Public Class JMENU2
                     s += 1
                 Loop Until s > 54
                 Call mae.JIS前("JISY09F22B", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 Call kou.J08021FZ更1(0)
                 Call kou.J08021FZ更2(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J08021FZ画.aspx")
         End If
@@ -331,15 +361,21 @@ Partial Public Class JMENU2
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 Call mae.JIS前("JISY0912", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 Call kou.J08021更(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J08021画.aspx")
         End If
@@ -365,6 +401,7 @@ Partial Public Class JMENU2
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 s = 1
                 ' This form uses shorter blocks: 1–7, 10–16, 19–25 and 28–34. That is four blocks
                 ' of seven, 28 calls, and 8–9, 17–18 and 26–27 are never passed.
@@ -389,15 +426,20 @@ Partial Public Class JMENU2
                 Loop Until s > 34
                 ' The F22A call runs once, after all F21A calls, with s = 0.
                 Call mae.JIS前("JISY09F22A", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 Call kou.J08022F更1(0)
                 Call kou.J08022F更2(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J08022F画.aspx")
         End If
@@ -445,15 +487,21 @@ Partial Public Class JMENU2
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 Call mae.JIS前("JISY0912A", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 Call kou.J08022更(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J08022画.aspx")
         End If

@@ -20,6 +20,7 @@ Partial Public Class JMENU2
             If gLock = 0 Then
                 'Ｗ振Ｆの更新
                 mae.Open()
+                Try
                 ' The four loops pass s = 1–7, 10–16, 19–25 and 28–34, 28 calls in all; 8–9, 17–18
                 ' and 26–27 are never passed. JISY09F32 then runs once with s = 0.
                 For s = 1 To 7
@@ -35,9 +36,12 @@ Partial Public Class JMENU2
                     mae.JIS前("JISY09F31", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, Mn.複保F, StHcd組, 887)
                 Next
                 mae.JIS前("JISY09F32", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 'Ｋ集計Ｆの更新
                 kou.Open()
+                Try
                 ' These are the same year and number values passed to JIS前. They are set after
                 ' Open and before the first update call.
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
@@ -45,7 +49,9 @@ Partial Public Class JMENU2
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J08031F更1(0)
                 kou.J08031F更2(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             ' Response.Redirect with only a URL ends the response by throwing, so when 処理2 is
             ' checked none of the print, CSV or PDF steps below run in this request.
@@ -118,15 +124,21 @@ Partial Public Class JMENU2
             If gLock = 0 Then
                 'Ｗ振Ｆの更新
                 mae.Open()
+                Try
                 mae.JIS前("JISY0913", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 'Ｋ集計Ｆの更新
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J08031更(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J08031画.aspx")
         End If
@@ -159,6 +171,7 @@ Partial Public Class JMENU2
             If gLock = 0 Then
                 'Ｗ振Ｆの更新
                 mae.Open()
+                Try
                 For s = 1 To 7
                     mae.JIS前("JISY08F211", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, Mn.複保F, StHcd組, 887)
                 Next    'ｸﾘｱ
@@ -172,15 +185,20 @@ Partial Public Class JMENU2
                     mae.JIS前("JISY08F211", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, Mn.複保F, StHcd組, 887)
                 Next
                 mae.JIS前("JISY08F212", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 'Ｋ集計Ｆの更新
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J08032F更1(0)
                 kou.J08032F更2(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J08032F画.aspx")
         End If
@@ -234,15 +252,21 @@ Partial Public Class JMENU2
             If gLock = 0 Then
                 'Ｗ振Ｆの更新
                 mae.Open()
+                Try
                 mae.JIS前("JISY08B", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 'Ｋ集計Ｆの更新
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J08032更(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J08032画.aspx")
         End If
@@ -275,6 +299,7 @@ Partial Public Class JMENU2
             If gLock = 0 Then
                 'Ｗ振Ｆの更新
                 mae.Open()
+                Try
                 For s = 1 To 7
                     mae.JIS前("JISY09F41", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, Mn.複保F, StHcd組, 887)
                 Next    'ｸﾘｱ
@@ -288,15 +313,20 @@ Partial Public Class JMENU2
                     mae.JIS前("JISY09F41", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, Mn.複保F, StHcd組, 887)
                 Next
                 mae.JIS前("JISY09F42", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 'Ｋ集計Ｆの更新
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J0804F更1(0)
                 kou.J0804F更2(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J0804F画.aspx")
         End If
@@ -350,15 +380,21 @@ Partial Public Class JMENU2
             If gLock = 0 Then
                 'Ｗ振Ｆの更新
                 mae.Open()
+                Try
                 mae.JIS前("JISY0914", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 'Ｋ集計Ｆの更新
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J0804更(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J0804画.aspx")
         End If
@@ -391,14 +427,18 @@ Partial Public Class JMENU2
             If gLock = 0 Then
                 'Ｗ振Ｆの更新
                 mae.Open()
+                Try
                 mae.JIS前("JISY07001", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市)
                 mae.JIS前("JISY07002", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市)
                 ' Selector 4 is the same call the 様式６（１）続紙 handler makes, so both edit screens see
                 ' the same rebuilt source.
                 mae.JIS前("JISY07001", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 4, Mn.複保F, 1, EdHcd市)
+                Finally
                 mae.Close()
+                End Try
                 'Ｋ集計Ｆの更新
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -435,7 +475,9 @@ Partial Public Class JMENU2
                 kou.J06001更43(0)
                 kou.J06001更51(0)
                 kou.J06001更52(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J06001画.aspx")
         End If
@@ -466,17 +508,23 @@ Partial Public Class JMENU2
             If gLock = 0 Then
                 'Ｗ振Ｆの更新
                 mae.Open()
+                Try
                 mae.JIS前("JISY07001", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 4, Mn.複保F, 1, EdHcd市)
+                Finally
                 mae.Close()
+                End Try
                 'Ｋ集計Ｆの更新
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 ' Only J06001Z更51 runs here, so this rebuild is narrower than the one done by
                 ' 様式６（１）.
                 kou.J06001Z更51(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J06001Z画.aspx")
         End If
@@ -507,13 +555,17 @@ Partial Public Class JMENU2
             If gLock = 0 Then
                 'Ｗ振Ｆの更新
                 mae.Open()
+                Try
                 ' Form 6(2) passes selector 1 to both JISY07001 and JISY07002, where form 6(1)
                 ' passes 0.
                 mae.JIS前("JISY07001", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 1, Mn.複保F, 1, EdHcd市)
                 mae.JIS前("JISY07002", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 1, Mn.複保F, 1, EdHcd市)
+                Finally
                 mae.Close()
+                End Try
                 'Ｋ集計Ｆの更新
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -529,7 +581,9 @@ Partial Public Class JMENU2
                 kou.J06002更33(0)
                 kou.J06002更51(0)
                 kou.J06002更52(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J06002画.aspx")
         End If

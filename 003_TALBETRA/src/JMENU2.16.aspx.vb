@@ -16,10 +16,14 @@ Partial Public Class JMENU2
                 ' The JIS前 pass runs and its connection is closed before kou is opened, so the
                 ' two never hold connections at the same time.
                 mae.Open()
+                Try
                 mae.JIS前("JISY07001", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 2, Mn.複保F, 1, EdHcd市) '短期入所生活介護
                 mae.JIS前("JISY07002", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 2, Mn.複保F, 1, EdHcd市) '指定短期入所生活介護
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 ' kou reads the year, prefecture and insurer from these properties rather than
                 ' from arguments. They must be set after Open and before the first update
                 ' call.
@@ -49,7 +53,9 @@ Partial Public Class JMENU2
                 kou.J06003更43(0)
                 kou.J06003更51(0)
                 kou.J06003更52(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             ' This runs whether or not the lock allowed recalculation. When locked, the edit
             ' screen shows the stored figures.
@@ -82,12 +88,16 @@ Partial Public Class JMENU2
         If 処理2.Checked() = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 ' Form 6(4) uses the same two JIS前 sources as 6(3), but with argument 3
                 ' instead of 2.
                 mae.JIS前("JISY07001", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 3, Mn.複保F, 1, EdHcd市) '介護予防短期入所生活介護
                 mae.JIS前("JISY07002", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 3, Mn.複保F, 1, EdHcd市) '指定介護予防短期入所生活介護
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -103,7 +113,9 @@ Partial Public Class JMENU2
                 kou.J06004更33(0)
                 kou.J06004更51(0)
                 kou.J06004更52(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J06004画.aspx")
         End If
@@ -127,12 +139,16 @@ Partial Public Class JMENU2
         If 処理2.Checked() = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 ' Forms 6(5) and 6(6) use the A and B variants of the sources, each with
                 ' argument 0.
                 mae.JIS前("JISY07001A", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市) '短期入所療養介護（介護老人保健施設）
                 mae.JIS前("JISY07002A", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市) '指定短期入所療養介護（介護老人保健施設）
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -156,7 +172,9 @@ Partial Public Class JMENU2
                 kou.J06005更43(0)
                 kou.J06005更51(0)
                 kou.J06005更52(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J06005画.aspx")
         End If
@@ -180,10 +198,14 @@ Partial Public Class JMENU2
         If 処理2.Checked() = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前("JISY07001B", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市) '介護予防短期入所療養介護（介護老人保健施設）
                 mae.JIS前("JISY07002B", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市) '指定介護予防短期入所療養介護（介護老人保健施設）
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -207,7 +229,9 @@ Partial Public Class JMENU2
                 kou.J06006更43(0)
                 kou.J06006更51(0)
                 kou.J06006更52(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J06006画.aspx")
         End If
@@ -234,8 +258,11 @@ Partial Public Class JMENU2
         Prs_処理Ctrl()
         If 処理1.Checked() = True Then
             mae.Open()
+            Try
             mae.JIS前("JISY07001C", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市) '介護医療院
+            Finally
             mae.Close()
+            End Try
             ' The transfer pass (ten) must finish before kou updates, so the update works on
             ' the transferred rows.
             ten.Open()
@@ -245,13 +272,16 @@ Partial Public Class JMENU2
             ten.J0600B転(Mn.複保F)
             ten.Close()
             kou.Open()
+            Try
             kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
             kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
             kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
             ' Totaling passes the flag Mn.複保F to the update, while the 処理2 branch below passes
             ' 0.
             kou.J0600B更(Mn.複保F)
+            Finally
             kou.Close()
+            End Try
             ' The screen data is rebuilt over the full span from 1 to 887, not up to EdHcd市 as
             ' in the print call.
             jan.JS画(gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, 887)
@@ -265,16 +295,22 @@ Partial Public Class JMENU2
         If 処理2.Checked() = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前("JISY07001C", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市) '介護医療院
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
 
                 kou.J0600B更(0)
 
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J0600B画.aspx")
         End If
@@ -300,14 +336,18 @@ Partial Public Class JMENU2
         If 処理2.Checked() = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 ' Both JISY07011 calls are needed. Argument 0 and argument 2 prepare different
                 ' calculation sheets, and the second one (argument 2) is what the
                 ' continuation-sheet handler prepares by itself.
                 mae.JIS前("JISY07011", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, StHcd組, 887) '自立支援施設予算計算書（短期入所生活介護）
                 mae.JIS前("JISY07012", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, StHcd組, 887) '認知症対応型予算計算書（短期入所生活介護）
                 mae.JIS前("JISY07011", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 2, Mn.複保F, StHcd組, 887) '栄養マネジメントに係る加算予算計算書（短期入所生活介護）
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -340,7 +380,9 @@ Partial Public Class JMENU2
                 kou.J06011更43(0)
                 kou.J06011更51(0)
                 kou.J06011更52(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J06011画.aspx")
         End If
@@ -371,9 +413,13 @@ Partial Public Class JMENU2
         If 処理2.Checked() = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前("JISY07011", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 2, Mn.複保F, StHcd組, 887) '栄養マネジメントに係る加算予算計算書（短期入所生活介護）
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -404,7 +450,9 @@ Partial Public Class JMENU2
                 kou.J06011更43(0)
                 kou.J06011更51(0)
                 kou.J06011更52(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J06011Z画.aspx")
         End If
@@ -431,11 +479,15 @@ Partial Public Class JMENU2
         If 処理2.Checked() = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前("JISY07011", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 3, Mn.複保F, StHcd組, 887) '自立支援施設予算計算書（介護予防短期入所生活介護）
                 mae.JIS前("JISY07012", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 3, Mn.複保F, StHcd組, 887) '認知症対応型予算計算書（介護予防短期入所生活介護）
                 mae.JIS前("JISY07011", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 4, Mn.複保F, StHcd組, 887) '栄養マネジメントに係る加算予算計算書（介護予防短期入所生活介護）
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -466,7 +518,9 @@ Partial Public Class JMENU2
                 kou.J060111更43(0)
                 kou.J060111更51(0)
                 kou.J060111更52(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J060111画.aspx")
         End If
@@ -497,9 +551,13 @@ Partial Public Class JMENU2
         If 処理2.Checked() = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前("JISY07011", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 4, Mn.複保F, StHcd組, 887) '栄養マネジメントに係る加算予算計算書（介護予防短期入所生活介護）
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -530,7 +588,9 @@ Partial Public Class JMENU2
                 kou.J060111更43(0)
                 kou.J060111更51(0)
                 kou.J060111更52(0)
+                Finally
                 kou.Close()
+                End Try
 
             End If
             Response.Redirect("J060111Z画.aspx")

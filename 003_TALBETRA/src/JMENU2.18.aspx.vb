@@ -18,14 +18,18 @@ Partial Public Class JMENU2
             ' still opens the entry screen. Every 処理2 branch on this page follows the same rule.
             If gLock = 0 Then
                 mae.Open()
+                Try
                 ' JISY07011 and JISY07012 are prepared with identical arguments. The fifth
                 ' argument is 11 here and 14 for 様060124, and that is the only difference between
                 ' the two forms' preparations.
                 mae.JIS前("JISY07011", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 11, Mn.複保F, StHcd組, 887)
                 mae.JIS前("JISY07012", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 11, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 ' The kou update calls take no year or numbers as arguments. These three fields
                 ' must therefore be set after Open and before the first update call.
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
@@ -45,7 +49,9 @@ Partial Public Class JMENU2
                 kou.J060123更33(0)
                 kou.J060123更51(0)
                 kou.J060123更52(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             ' Response.Redirect with no second argument ends the response, so once 処理2 is checked
             ' none of the print, CSV or PDF branches below run in this request. The redirect is
@@ -84,11 +90,15 @@ Partial Public Class JMENU2
         If 処理2.Checked Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前("JISY07011", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 14, Mn.複保F, StHcd組, 887)
                 mae.JIS前("JISY07012", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 14, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -104,7 +114,9 @@ Partial Public Class JMENU2
                 kou.J060124更33(0)
                 kou.J060124更51(0)
                 kou.J060124更52(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J060124画.aspx")
         End If
@@ -131,14 +143,18 @@ Partial Public Class JMENU2
         If 処理2.Checked Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前("JISY07021", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, StHcd組, 887)
                 mae.JIS前("JISY07022", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, StHcd組, 887)
                 ' The 続紙 records are prepared here as well, because the update sequence below also
                 ' runs the J06021Z updates.
                 mae.JIS前("JISY07021", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 2, Mn.複保F, StHcd組, 887) '続紙
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -171,7 +187,9 @@ Partial Public Class JMENU2
                 kou.J06021更43(0)
                 kou.J06021更51(0)
                 kou.J06021更52(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J06021画.aspx")
         End If
@@ -196,13 +214,17 @@ Partial Public Class JMENU2
         If 処理2.Checked Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 ' Only the 続紙 records are prepared here. The update sequence is still the full one
                 ' from 様060210, including the main sheet calls. Keep the two lists identical when
                 ' changing either one.
                 mae.JIS前("JISY07021", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 2, Mn.複保F, StHcd組, 887) '続紙
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -233,7 +255,9 @@ Partial Public Class JMENU2
                 kou.J06021更43(0)
                 kou.J06021更51(0)
                 kou.J06021更52(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J06021Z画.aspx")
         End If
@@ -258,11 +282,15 @@ Partial Public Class JMENU2
         If 処理2.Checked Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前("JISY07021", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 1, Mn.複保F, StHcd組, 887)
                 mae.JIS前("JISY07022", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 1, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -278,7 +306,9 @@ Partial Public Class JMENU2
                 kou.J06022更33(0)
                 kou.J06022更51(0)
                 kou.J06022更52(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J06022画.aspx")
         End If
@@ -303,14 +333,18 @@ Partial Public Class JMENU2
         If 処理2.Checked Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前("JISY07031", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, StHcd組, 887)
                 mae.JIS前("JISY07032", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, StHcd組, 887)
                 ' The 続紙 records are prepared here as well, because the update sequence below also
                 ' runs the J06031Z updates.
                 mae.JIS前("JISY07031", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 2, Mn.複保F, StHcd組, 887) '続紙
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -345,7 +379,9 @@ Partial Public Class JMENU2
                 kou.J06031更43(0)
                 kou.J06031更51(0)
                 kou.J06031更52(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J06031画.aspx")
         End If
@@ -370,13 +406,17 @@ Partial Public Class JMENU2
         If 処理2.Checked Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 ' Only the 続紙 records are prepared here. The update sequence is still the full one
                 ' from 様060310, including the main sheet calls. Keep the two lists identical when
                 ' changing either one.
                 mae.JIS前("JISY07031", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 2, Mn.複保F, StHcd組, 887) '続紙
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -409,7 +449,9 @@ Partial Public Class JMENU2
                 kou.J06031更43(0)
                 kou.J06031更51(0)
                 kou.J06031更52(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J06031Z画.aspx")
         End If
@@ -434,11 +476,15 @@ Partial Public Class JMENU2
         If 処理2.Checked Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前("JISY07031", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 1, Mn.複保F, StHcd組, 887)
                 mae.JIS前("JISY07032", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 1, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -454,7 +500,9 @@ Partial Public Class JMENU2
                 kou.J06032更33(0)
                 kou.J06032更51(0)
                 kou.J06032更52(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J06032画.aspx")
         End If
@@ -482,8 +530,11 @@ Partial Public Class JMENU2
         ' shown.
         If 処理1.Checked Then
             mae.Open()
+            Try
             mae.JIS前("JISY07041", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, StHcd組, 887)
+            Finally
             mae.Close()
+            End Try
 
             ten.Open()
             ten.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
@@ -499,13 +550,16 @@ Partial Public Class JMENU2
             ten.Close()
 
             kou.Open()
+            Try
             kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
             kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
             kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
             ' The aggregation path passes Mn.複保F here, while the 処理2 branch below passes 0 to the
             ' same update.
             kou.J0604更(Mn.複保F)
+            Finally
             kou.Close()
+            End Try
 
             ' The fourth argument is 0 here; JS印 in the print branch takes no such argument.
             jan.JS画(gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, StHcd組, 887)
@@ -520,17 +574,23 @@ Partial Public Class JMENU2
         If 処理2.Checked Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前("JISY07041", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 ' The entry path passes 0 here, unlike the aggregation path above, which passes
                 ' Mn.複保F.
                 kou.J0604更(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J0604画.aspx")
         End If

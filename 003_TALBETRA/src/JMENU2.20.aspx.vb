@@ -19,19 +19,25 @@ Partial Public Class JMENU2
             If gLock = 0 Then
                 '    'データ変換処理(前)
                 mae.Open()
+                Try
                 ' This form alone uses the lower range, 1 to EdHcd市. The print call below passes
                 ' the same pair, so change both together.
                 mae.JIS前("JISY11", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, EdHcd市)
+                Finally
                 mae.Close()
+                End Try
                 ''データベース更新
                 kou.Open()
+                Try
                 ' The update call takes only a flag, so the three key fields are handed to kou
                 ' here, after Open and before the call.
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J10更(0)
+                Finally
                 kou.Close()
+                End Try
             End If
 
             '            '画面表示
@@ -79,17 +85,23 @@ Partial Public Class JMENU2
             If gLock = 0 Then
                 '    'データ変換処理(前)
                 mae.Open()
+                Try
                 ' 様式11(1) and 様式11(2) share the "JISY12" source. They differ only in the fifth
                 ' argument (0 here, 1 in 様1102) and in the kou update call.
                 mae.JIS前("JISY12", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 ''データベース更新
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J11更(0)
+                Finally
                 kou.Close()
+                End Try
             End If
 
             '            '画面表示
@@ -133,17 +145,23 @@ Partial Public Class JMENU2
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 ' The fifth argument 1 is what separates this from the 様1101 conversion of the
                 ' same "JISY12" source.
                 mae.JIS前("JISY12", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 1, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 ''データベース更新
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J112更(0)
+                Finally
                 kou.Close()
+                End Try
             End If
 
             ' The edit page opens whatever gLock holds. Only the rebuild above depends on it.
@@ -185,15 +203,21 @@ Partial Public Class JMENU2
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前("JISY21", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 ''データベース更新
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J21更(0)
+                Finally
                 kou.Close()
+                End Try
             End If
 
             '            '画面表示
@@ -239,8 +263,11 @@ Partial Public Class JMENU2
             ' This aggregation runs whatever gLock holds. The steps run in order: conversion, ten
             ' transfer, kou update, then JS画. Each class is closed before the next one opens.
             mae.Open()
+            Try
             mae.JIS前("JISY01", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, StHcd組, 887)
+            Finally
             mae.Close()
+            End Try
             ten.Open()
             ten.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
             ten.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
@@ -249,13 +276,16 @@ Partial Public Class JMENU2
             ten.Close()
             ''データベース更新
             kou.Open()
+            Try
             kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
             kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
             kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
             ' Here J01更2 is always called with Mn.複保F, whichever range the insurer number is in.
             ' The 更新 branch below instead passes 0 and picks by range.
             kou.J01更2(Mn.複保F)
+            Finally
             kou.Close()
+            End Try
             ''集計処理
             jan.JS画(gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, StHcd組, 887)
             ' The aggregation does not redirect, so the remaining 処理 checks are still evaluated
@@ -273,11 +303,15 @@ Partial Public Class JMENU2
             If gLock = 0 Then
                 '    'データ変換処理(前)
                 mae.Open()
+                Try
                 ' Unlike the aggregation above, this conversion covers the full range 1 to 887.
                 mae.JIS前("JISY01", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, 1, 887)
+                Finally
                 mae.Close()
+                End Try
                 'データベース更新
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -291,7 +325,9 @@ Partial Public Class JMENU2
                     kou.J01更2(0)
                 End If
 
+                Finally
                 kou.Close()
+                End Try
             End If
 
             ''画面表示
@@ -345,15 +381,21 @@ Partial Public Class JMENU2
             If gLock = 0 Then
                 '    'データ変換処理(前)
                 mae.Open()
+                Try
                 mae.JIS前("JISY012", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 ''データベース更新
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J0102更(0)
+                Finally
                 kou.Close()
+                End Try
             End If
 
             '            '画面表示
@@ -395,14 +437,20 @@ Partial Public Class JMENU2
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前("JISK04", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.JK44更(0)
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("JK44画.aspx")
         End If
@@ -440,15 +488,21 @@ Partial Public Class JMENU2
             If gLock = 0 Then
                 '    'データ変換処理(前)
                 mae.Open()
+                Try
                 mae.JIS前("JISK04B", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 ''データベース更新
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.JK44B更(0)
+                Finally
                 kou.Close()
+                End Try
             End If
 
             '            '画面表示
@@ -490,15 +544,21 @@ Partial Public Class JMENU2
             If gLock = 0 Then
                 '    'データ変換処理(前)
                 mae.Open()
+                Try
                 mae.JIS前("JISK042", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 ''データベース更新
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.JK45更(0)
+                Finally
                 kou.Close()
+                End Try
             End If
 
             '            '画面表示
@@ -539,15 +599,21 @@ Partial Public Class JMENU2
             If gLock = 0 Then
                 '    'データ変換処理(前)
                 mae.Open()
+                Try
                 mae.JIS前("JISK042B", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 ''データベース更新
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.JK45B更(0)
+                Finally
                 kou.Close()
+                End Try
             End If
 
             '            '画面表示

@@ -35,6 +35,7 @@ Partial Public Class JMENU2
         '検診データ追加処理
         If 処理1.Checked = True Then
             mae.Open()
+            Try
             mae.JIS前("JISNB", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, sv, 1, 887) 'データの引き継ぎ (JISNB)　満年齢
             mae.JIS前("JISNC11", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, sv, 1, 887) 'データの引き継ぎ (JISNC11)　満年齢
             mae.JIS前("JISNC11A", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, sv, 1, 887) 'データの引き継ぎ (JISNC11A)　満年齢
@@ -43,7 +44,9 @@ Partial Public Class JMENU2
             mae.JIS前("JISY07001C", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, sv, 1, EdHcd市) 'データの引き継ぎ (JISY07001C) 基本健診　受診上限
             mae.JIS前("JISY07041", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, sv, StHcd組, 887) 'データの引き継ぎ (JISY07041)　追加項目　受診上限
             mae.JIS前("JISY01", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, sv, StHcd組, 887) 'JISY01　健診受診ログデータ
+            Finally
             mae.Close()
+            End Try
 
             ten.Open()
             ten.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
@@ -81,6 +84,7 @@ Partial Public Class JMENU2
             ten.Close()
 
             kou.Open()
+            Try
             kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
             kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
             kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -91,7 +95,9 @@ Partial Public Class JMENU2
             kou.J0600B更(sv)
             kou.J0604更(sv)
             kou.J01更2(sv)
+            Finally
             kou.Close()
+            End Try
 
             jan.JS画(gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, sv, 1, 887)
             ''''''''''''

@@ -16,17 +16,23 @@ Partial Public Class JMENU2_K721
     If 処理2.Checked Then
       If gLock = 0 Then
         mae.Open()
+        Try
         Call mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7218", Mn.複保F, StHcd組, 887)
+        Finally
         mae.Close()
+        End Try
 
         kou.Open()
+        Try
         kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
         kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
         kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
         ' Receives the sheet code together with its continuation code, so the update covers the
         ' sheet and its 続紙 together.
         Call kou.J070211更(0, "7218", "7218Z")
+        Finally
         kou.Close()
+        End Try
       End If
       ' Response.Redirect with one argument ends the response, so the print, CSV and PDF checks
       ' below never run for this choice. When gLock is not 0 the edit screen still opens, but
@@ -65,21 +71,27 @@ Partial Public Class JMENU2_K721
     If 処理2.Checked Then
       If gLock = 0 Then
         mae.Open()
+        Try
         ' JISY08KF721 runs 60 times, once for each s from 1 to 60, and then JISY08KF722 runs once
         ' with 0 in that slot.
         For s = 1 To 60
           Call mae.JIS前07("JISY08KF721", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, "7219", Mn.複保F, StHcd組, 887)
         Next s
         Call mae.JIS前07("JISY08KF722", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7219", Mn.複保F, StHcd組, 887)
+        Finally
         mae.Close()
+        End Try
 
         kou.Open()
+        Try
         kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
         kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
         kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
         Call kou.J070211F更1(0, "7219")
         Call kou.J070211F更2(0, "7219")
+        Finally
         kou.Close()
+        End Try
       End If
       Response.Redirect("J070211F画.aspx")
     End If
@@ -142,19 +154,25 @@ Partial Public Class JMENU2_K721
     If 処理2.Checked Then
       If gLock = 0 Then
         mae.Open()
+        Try
         For s = 1 To 60
           Call mae.JIS前07("JISY08KF721", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, "7219Z", Mn.複保F, StHcd組, 887)
         Next s
         Call mae.JIS前07("JISY08KF722", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7219Z", Mn.複保F, StHcd組, 887)
+        Finally
         mae.Close()
+        End Try
 
         kou.Open()
+        Try
         kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
         kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
         kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
         Call kou.J070211FZ更1(0, "7219Z")
         Call kou.J070211FZ更2(0, "7219Z")
+        Finally
         kou.Close()
+        End Try
       End If
       Response.Redirect("J070211FZ画.aspx")
     End If
@@ -212,15 +230,21 @@ Partial Public Class JMENU2_K721
     If 処理2.Checked Then
       If gLock = 0 Then
         mae.Open()
+        Try
         Call mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7219", Mn.複保F, StHcd組, 887)
+        Finally
         mae.Close()
+        End Try
 
         kou.Open()
+        Try
         kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
         kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
         kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
         Call kou.J070211更(0, "7219", "7219Z")
+        Finally
         kou.Close()
+        End Try
       End If
       Response.Redirect("J070211画.aspx")
     End If
@@ -254,19 +278,25 @@ Partial Public Class JMENU2_K721
       If gLock = 0 Then
         '前期処理実行
         mae.Open()
+        Try
         For s = 1 To 60
           Call mae.JIS前07("JISY08KF721", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, "721A", Mn.複保F, StHcd組, 887)
         Next s
         Call mae.JIS前07("JISY08KF722", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "721A", Mn.複保F, StHcd組, 887)
+        Finally
         mae.Close()
+        End Try
 
         kou.Open()
+        Try
         kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
         kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
         kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
         Call kou.J070211F更1(0, "721A")
         Call kou.J070211F更2(0, "721A")
+        Finally
         kou.Close()
+        End Try
       End If
       Response.Redirect("J070211F画.aspx")
     End If
@@ -324,19 +354,25 @@ Partial Public Class JMENU2_K721
     If 処理2.Checked Then
       If gLock = 0 Then
         mae.Open()
+        Try
         For s = 1 To 60
           Call mae.JIS前07("JISY08KF721", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, "721AZ", Mn.複保F, StHcd組, 887)
         Next s
         Call mae.JIS前07("JISY08KF722", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "721AZ", Mn.複保F, StHcd組, 887)
+        Finally
         mae.Close()
+        End Try
 
         kou.Open()
+        Try
         kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
         kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
         kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
         Call kou.J070211FZ更1(0, "721AZ")
         Call kou.J070211FZ更2(0, "721AZ")
+        Finally
         kou.Close()
+        End Try
       End If
       Response.Redirect("J070211FZ画.aspx")
     End If
@@ -391,15 +427,21 @@ Partial Public Class JMENU2_K721
     If 処理2.Checked Then
       If gLock = 0 Then
         mae.Open()
+        Try
         Call mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "721A", Mn.複保F, StHcd組, 887)
+        Finally
         mae.Close()
+        End Try
 
         kou.Open()
+        Try
         kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
         kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
         kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
         Call kou.J070211更(0, "721A", "721AZ")
+        Finally
         kou.Close()
+        End Try
       End If
       Response.Redirect("J070211画.aspx")
     End If

@@ -52,6 +52,7 @@ Partial Public Class JMENU2_K721
             ' locked year still opens the screen with its existing data.
             If gLock = 0 Then
                 mae.Open()
+                Try
                 ' Runs the JISY08KF721 step once for each index from 1 to 60, then runs
                 ' JISY08KF722 once with index 0.
                 For i = 1 To 60
@@ -59,8 +60,11 @@ Partial Public Class JMENU2_K721
                 Next
                 mae.JIS前07("JISY08KF722", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7211", Mn.複保F, StHcd組, 887)
                 ' mae is closed before kou is opened, so the two are never open together.
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 ' kou takes year, prefecture and insurer through fields, not arguments, so they
                 ' must be set before the update calls.
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
@@ -68,7 +72,9 @@ Partial Public Class JMENU2_K721
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070211F更1(0, "7211")
                 kou.J070211F更2(0, "7211")
+                Finally
                 kou.Close()
+                End Try
             End If
             ' Response.Redirect ends the response here, so none of the print, CSV or formula
             ' branches below run after 処理2.
@@ -143,18 +149,24 @@ Partial Public Class JMENU2_K721
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 For i = 1 To 60
                     mae.JIS前07("JISY08KF721", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, i, "7211Z", Mn.複保F, StHcd組, 887)
                 Next
                 mae.JIS前07("JISY08KF722", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7211Z", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070211FZ更1(0, "7211Z")
                 kou.J070211FZ更2(0, "7211Z")
+                Finally
                 kou.Close()
+                End Try
             End If
             ' The continuation sheet has its own screen, J070211FZ画.aspx.
             Response.Redirect("J070211FZ画.aspx")
@@ -218,17 +230,23 @@ Partial Public Class JMENU2_K721
             '   処理２　前年度向け
             If gLock = 0 Then
                 mae.Open()
+                Try
                 ' The base form prepares with JISY08K7 at index 0 only, with no loop over indexes.
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7211", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 ' The update receives both the base code and the continuation code "7211Z".
                 kou.J070211更(0, "7211", "7211Z")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070211画.aspx")
         End If
@@ -267,18 +285,24 @@ Partial Public Class JMENU2_K721
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 For i = 1 To 60
                     mae.JIS前07("JISY08KF721", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, i, "7212", Mn.複保F, StHcd組, 887)
                 Next
                 mae.JIS前07("JISY08KF722", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7212", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070211F更1(0, "7212")
                 kou.J070211F更2(0, "7212")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070211F画.aspx")
         End If
@@ -342,18 +366,24 @@ Partial Public Class JMENU2_K721
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 For i = 1 To 60
                     mae.JIS前07("JISY08KF721", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, i, "7212Z", Mn.複保F, StHcd組, 887)
                 Next
                 mae.JIS前07("JISY08KF722", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7212Z", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070211FZ更1(0, "7212Z")
                 kou.J070211FZ更2(0, "7212Z")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070211FZ画.aspx")
         End If
@@ -415,16 +445,22 @@ Partial Public Class JMENU2_K721
             '   処理２　前年度向け
             If gLock = 0 Then
                 mae.Open()
+                Try
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7212", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 ' Passes the 7212 base and continuation codes to the shared 7211 update.
                 kou.J070211更(0, "7212", "7212Z")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070211画.aspx")
         End If
@@ -460,18 +496,24 @@ Partial Public Class JMENU2_K721
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 For i = 1 To 60
                     mae.JIS前07("JISY08KF721", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, i, "7213", Mn.複保F, StHcd組, 887)
                 Next
                 mae.JIS前07("JISY08KF722", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7213", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070211F更1(0, "7213")
                 kou.J070211F更2(0, "7213")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070211F画.aspx")
         End If

@@ -23,6 +23,7 @@ Partial Public Class JMENU2_K731
             '中間値クリア（ＳＳはなし）
             If gLock = 0 Then
                 mae.Open()
+                Try
                 ' Clears the JISY08KF731 entries for every index from 1 through 36, then
                 ' JISY08KF732 once with index 0.
                 For i As Integer = 1 To 36
@@ -30,17 +31,22 @@ Partial Public Class JMENU2_K731
 
                 Next
                 mae.JIS前07("JISY08KF732", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7314", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 ' The year and numbers are set on kou before the two update calls, which
                 ' themselves take only index 0 and the form code.
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070311F更1(0, "7314")
                 kou.J070311F更2(0, "7314")
+                Finally
                 kou.Close()
+                End Try
             End If
 
             '入力＆計算画面へ
@@ -128,18 +134,24 @@ Partial Public Class JMENU2_K731
             If gLock = 0 Then
 
                 mae.Open()
+                Try
                 ' There is no per-index loop here, unlike the F handlers; a single call with index
                 ' 0 clears JISY08K7.
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ,
                             gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7314", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070311更(0, "7314")
+                Finally
                 kou.Close()
+                End Try
 
             End If
 
@@ -188,6 +200,7 @@ Partial Public Class JMENU2_K731
             If gLock = 0 Then
 
                 mae.Open()
+                Try
                 ' Same 1 to 36 index range as the other attached-table handlers.
                 For i As Integer = 1 To 36
                     mae.JIS前07("JISY08KF731", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ,
@@ -196,15 +209,20 @@ Partial Public Class JMENU2_K731
                 Next
                 mae.JIS前07("JISY08KF732", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ,
                             gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7315", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070311F更1(0, "7315")
                 kou.J070311F更2(0, "7315")
+                Finally
                 kou.Close()
+                End Try
             End If
 
             '入力＆計算画面へ
@@ -281,16 +299,22 @@ Partial Public Class JMENU2_K731
             If gLock = 0 Then
 
                 mae.Open()
+                Try
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ,
                             gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7315", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070311更(0, "7315")
+                Finally
                 kou.Close()
+                End Try
             End If
 
             '入力＆計算画面へ
@@ -335,6 +359,7 @@ Partial Public Class JMENU2_K731
             If gLock = 0 Then
 
                 mae.Open()
+                Try
                 ' Clears indexes 1 through 36, then index 0 of JISY08KF732.
                 For i As Integer = 1 To 36
                     mae.JIS前07("JISY08KF731", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ,
@@ -343,15 +368,20 @@ Partial Public Class JMENU2_K731
                 Next
                 mae.JIS前07("JISY08KF732", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ,
                             gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7316", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070311F更1(0, "7316")
                 kou.J070311F更2(0, "7316")
+                Finally
                 kou.Close()
+                End Try
 
             End If
 
@@ -429,16 +459,22 @@ Partial Public Class JMENU2_K731
             If gLock = 0 Then
 
                 mae.Open()
+                Try
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ,
                             gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7316", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070311更(0, "7316")
+                Finally
                 kou.Close()
+                End Try
 
             End If
 
@@ -485,6 +521,7 @@ Partial Public Class JMENU2_K731
             If gLock = 0 Then
 
                 mae.Open()
+                Try
                 ' Clears indexes 1 through 36, then index 0 of JISY08KF732.
                 For i As Integer = 1 To 36
                     mae.JIS前07("JISY08KF731", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ,
@@ -493,15 +530,20 @@ Partial Public Class JMENU2_K731
                 Next
                 mae.JIS前07("JISY08KF732", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ,
                             gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7317", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070311F更1(0, "7317")
                 kou.J070311F更2(0, "7317")
+                Finally
                 kou.Close()
+                End Try
 
             End If
 
@@ -579,16 +621,22 @@ Partial Public Class JMENU2_K731
             If gLock = 0 Then
 
                 mae.Open()
+                Try
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ,
                             gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7317", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070311更(0, "7317")
+                Finally
                 kou.Close()
+                End Try
             End If
 
             '入力＆計算画面へ
@@ -636,6 +684,7 @@ Partial Public Class JMENU2_K731
             If gLock = 0 Then
 
                 mae.Open()
+                Try
                 ' Clears indexes 1 through 36, then index 0 of JISY08KF732.
                 For i As Integer = 1 To 36
                     mae.JIS前07("JISY08KF731", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ,
@@ -644,15 +693,20 @@ Partial Public Class JMENU2_K731
                 Next
                 mae.JIS前07("JISY08KF732", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ,
                             gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7318", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070311F更1(0, "7318")
                 kou.J070311F更2(0, "7318")
+                Finally
                 kou.Close()
+                End Try
 
             End If
 

@@ -351,6 +351,7 @@ Partial Public Class JMENU2_K732
             If gLock = 0 Then
 
                 mae.Open()
+                Try
 
                 For i = 1 To 36
                     ' Entry preparation for the appendix form: sheets 1 to 36 of JISY08KF731 are
@@ -376,9 +377,12 @@ Partial Public Class JMENU2_K732
                             StHcd組,
                             887)
 
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
 
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
@@ -389,7 +393,9 @@ Partial Public Class JMENU2_K732
                 kou.J070321F更1(0, "7321")
                 kou.J070321F更2(0, "7321")
 
+                Finally
                 kou.Close()
+                End Try
 
             End If
 
@@ -485,6 +491,7 @@ Partial Public Class JMENU2_K732
             If gLock = 0 Then
 
                 mae.Open()
+                Try
 
                 mae.JIS前07("JISY08K7",
                             gﾈﾝﾄﾞ,
@@ -496,9 +503,12 @@ Partial Public Class JMENU2_K732
                             StHcd組,
                             887)
 
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
 
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
@@ -506,7 +516,9 @@ Partial Public Class JMENU2_K732
 
                 kou.J070321更(0, "7321")
 
+                Finally
                 kou.Close()
+                End Try
 
             End If
 
@@ -554,6 +566,7 @@ Partial Public Class JMENU2_K732
             If gLock = 0 Then
 
                 mae.Open()
+                Try
 
                 For i = 1 To 36
 
@@ -578,9 +591,12 @@ Partial Public Class JMENU2_K732
                             StHcd組,
                             887)
 
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
 
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
@@ -589,7 +605,9 @@ Partial Public Class JMENU2_K732
                 kou.J070321F更1(0, "7322")
                 kou.J070321F更2(0, "7322")
 
+                Finally
                 kou.Close()
+                End Try
 
             End If
 
@@ -671,6 +689,7 @@ Partial Public Class JMENU2_K732
             If gLock = 0 Then
 
                 mae.Open()
+                Try
 
                 mae.JIS前07("JISY08K7",
                             gﾈﾝﾄﾞ,
@@ -682,9 +701,12 @@ Partial Public Class JMENU2_K732
                             StHcd組,
                             887)
 
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
 
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
@@ -692,7 +714,9 @@ Partial Public Class JMENU2_K732
 
                 kou.J070321更(0, "7322")
 
+                Finally
                 kou.Close()
+                End Try
 
             End If
 
@@ -740,6 +764,7 @@ Partial Public Class JMENU2_K732
             If gLock = 0 Then
 
                 mae.Open()
+                Try
 
                 For i = 1 To 36
                     mae.JIS前07("JISY08KF731",
@@ -762,9 +787,12 @@ Partial Public Class JMENU2_K732
                             Mn.複保F,
                             StHcd組,
                             887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -772,7 +800,9 @@ Partial Public Class JMENU2_K732
                 kou.J070321F更1(0, "7323")
                 kou.J070321F更2(0, "7323")
 
+                Finally
                 kou.Close()
+                End Try
 
             End If
 
@@ -851,6 +881,7 @@ Partial Public Class JMENU2_K732
             If gLock = 0 Then
 
                 mae.Open()
+                Try
 
                 mae.JIS前07("JISY08K7",
                             gﾈﾝﾄﾞ,
@@ -862,9 +893,12 @@ Partial Public Class JMENU2_K732
                             StHcd組,
                             887)
 
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
 
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
@@ -872,7 +906,9 @@ Partial Public Class JMENU2_K732
 
                 kou.J070321更(0, "7323")
 
+                Finally
                 kou.Close()
+                End Try
 
             End If
 

@@ -26,6 +26,7 @@ Partial Public Class JMENU2_K732
             ' opens on whatever data already exists.
             If gLock = 0 Then
                 mae.Open()
+                Try
                 '前処理呼び出し
                 For s = 1 To 36
                     ' There is one call for each s from 1 to 36 (36 calls) with JISY08KF731, then
@@ -35,8 +36,11 @@ Partial Public Class JMENU2_K732
                 mae.JIS前07("JISY08KF732", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7324", Mn.複保F, StHcd組, 887)
                 ' mae is closed before kou is opened, so the update calls start only after every
                 ' preprocessing call has returned.
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 ' The update calls get year, prefecture and insurer only through these fields, so
                 ' the fields are set before 更1 and 更2.
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
@@ -44,7 +48,9 @@ Partial Public Class JMENU2_K732
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070321F更1(0, "7324")
                 kou.J070321F更2(0, "7324")
+                Finally
                 kou.Close()
+                End Try
             End If
             ' Redirect ends the response by throwing ThreadAbortException. When option 2 is
             ' chosen, the print, CSV and PDF branches below never run, whether or not the
@@ -119,16 +125,22 @@ Partial Public Class JMENU2_K732
             ' J070321画 without preprocessing.
             If gLock = 0 Then
                 mae.Open()
+                Try
                 '前処理呼び出し
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7324", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070321更(0, "7324")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070321画.aspx")
         End If
@@ -167,19 +179,25 @@ Partial Public Class JMENU2_K732
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 '前処理呼び出し
                 For s = 1 To 36
                     mae.JIS前07("JISY08KF731", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, "7325", Mn.複保F, StHcd組, 887)
                 Next s
                 mae.JIS前07("JISY08KF732", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7325", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070321F更1(0, "7325")
                 kou.J070321F更2(0, "7325")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070321F画.aspx")
         End If
@@ -232,16 +250,22 @@ Partial Public Class JMENU2_K732
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 '前処理呼び出し
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7325", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070321更(0, "7325")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070321画.aspx")
         End If
@@ -274,19 +298,25 @@ Partial Public Class JMENU2_K732
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 '前処理呼び出し
                 For s = 1 To 36
                     mae.JIS前07("JISY08KF731", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, "7326", Mn.複保F, StHcd組, 887)
                 Next s
                 mae.JIS前07("JISY08KF732", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7326", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070321F更1(0, "7326")
                 kou.J070321F更2(0, "7326")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070321F画.aspx")
         End If
@@ -340,16 +370,22 @@ Partial Public Class JMENU2_K732
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 '前処理呼び出し
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7326", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070321更(0, "7326")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070321画.aspx")
         End If
@@ -383,19 +419,25 @@ Partial Public Class JMENU2_K732
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 '前処理呼び出し
                 For s = 1 To 36
                     mae.JIS前07("JISY08KF731", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, "7327", Mn.複保F, StHcd組, 887)
                 Next s
                 mae.JIS前07("JISY08KF732", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7327", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070321F更1(0, "7327")
                 kou.J070321F更2(0, "7327")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070321F画.aspx")
         End If
@@ -447,16 +489,22 @@ Partial Public Class JMENU2_K732
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 '前処理呼び出し
                 mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7327", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
 
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070321更(0, "7327")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070321画.aspx")
         End If
@@ -491,19 +539,25 @@ Partial Public Class JMENU2_K732
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
+                Try
                 '前処理呼び出し
                 For s = 1 To 36
                     mae.JIS前07("JISY08KF731", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, s, "7328", Mn.複保F, StHcd組, 887)
                 Next s
                 mae.JIS前07("JISY08KF732", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7328", Mn.複保F, StHcd組, 887)
+                Finally
                 mae.Close()
+                End Try
                 kou.Open()
+                Try
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 kou.J070321F更1(0, "7328")
                 kou.J070321F更2(0, "7328")
+                Finally
                 kou.Close()
+                End Try
             End If
             Response.Redirect("J070321F画.aspx")
         End If
