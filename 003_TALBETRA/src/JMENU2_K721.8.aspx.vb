@@ -17,7 +17,7 @@ Partial Public Class JMENU2_K721
     Protected Sub HCD_TextChanged(sender As Object, e As EventArgs) Handles HCD.TextChanged
 
         '   保険者が変わった
-        If Not IsNumeric(HCD.Text) Then
+        If Not IsNumeric(HCD.Text) OrElse CDbl(HCD.Text) > Integer.MaxValue OrElse CDbl(HCD.Text) < Integer.MinValue Then
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
         End If
         gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = CInt(HCD.Text)

@@ -262,9 +262,9 @@ Partial Public Class JMENU2_K722
     End Sub
 
     Protected Sub HCD_TextChanged(sender As Object, e As EventArgs) Handles HCD.TextChanged
-        ' Non-numeric input is replaced by the previous insurer number, so the stored number never
-        ' takes a non-numeric value from here.
-        If IsNumeric(HCD.Text) = False Then
+        ' Non-numeric input, or a number beyond the Integer range, is replaced by the previous
+        ' insurer number, so the stored number never takes such a value from here.
+        If IsNumeric(HCD.Text) = False OrElse CDbl(HCD.Text) > Integer.MaxValue OrElse CDbl(HCD.Text) < Integer.MinValue Then
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
         End If
         gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = HCD.Text

@@ -302,8 +302,9 @@ Partial Public Class JMENU2_K732
 
     Protected Sub HCD_TextChanged(sender As Object, e As EventArgs) Handles HCD.TextChanged
 
-        ' Non-numeric input is discarded and the previous insurer number is put back.
-        If Not IsNumeric(HCD.Text) Then
+        ' Non-numeric input, or a number beyond the Integer range, is discarded and the previous
+        ' insurer number is put back.
+        If Not IsNumeric(HCD.Text) OrElse CDbl(HCD.Text) > Integer.MaxValue OrElse CDbl(HCD.Text) < Integer.MinValue Then
 
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
 
