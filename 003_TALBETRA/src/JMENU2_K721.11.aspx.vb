@@ -96,8 +96,8 @@ Partial Public Class JMENU2_K721
       Response.Redirect("J070211F画.aspx")
     End If
     ' Print and CSV both need the pt preparation, so it runs before either branch. If any step
-    ' throws, the later steps are skipped and an alert is queued, but the print and CSV branches
-    ' below still run. pt.Close always runs.
+    ' throws, the later steps are skipped, an alert is queued and the handler ends, so the print
+    ' and CSV branches below do not run. pt.Close always runs.
     If 処理4.Checked = True Or 処理5.Checked = True Then
       pt.Open()
       pt.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
@@ -118,6 +118,7 @@ Partial Public Class JMENU2_K721
 
       Catch ex As Exception
         Call JMsgBox("準備処理　様式７－２（１－９）附表", ex.Message)
+        Exit Sub
       Finally
         pt.Close()
       End Try
@@ -196,6 +197,7 @@ Partial Public Class JMENU2_K721
 
       Catch ex As Exception
         Call JMsgBox("準備処理　様式７－２（１－９）附表続紙", ex.Message)
+        Exit Sub
       Finally
         pt.Close()
       End Try
@@ -321,6 +323,7 @@ Partial Public Class JMENU2_K721
 
       Catch ex As Exception
         Call JMsgBox("準備処理　様式７－２（１－１０）附表", ex.Message)
+        Exit Sub
       Finally
         pt.Close()
       End Try
@@ -396,6 +399,7 @@ Partial Public Class JMENU2_K721
 
       Catch ex As Exception
         Call JMsgBox("準備処理　様式７－２（１－１０）附表続紙", ex.Message)
+        Exit Sub
       Finally
         pt.Close()
       End Try

@@ -91,8 +91,8 @@ Partial Public Class JMENU2_K721
             pt.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
             pt.gdiv = gdiv
 
-            ' Finally closes pt even if a step throws. A failure is reported with JMsgBox, but the
-            ' print or CSV branch below still runs.
+            ' Finally closes pt even if a step throws. A failure is reported with JMsgBox and ends
+            ' the handler, so the print or CSV branch below does not run.
             Try
                 ' Steps S1 to S4 take the 複保F flag. Steps S5 to S8 take only the form code.
                 pt.J070211FS1(Mn.複保F, "7211")
@@ -105,6 +105,7 @@ Partial Public Class JMENU2_K721
                 pt.J070211FS8("7211")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－２（１－１）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -192,6 +193,7 @@ Partial Public Class JMENU2_K721
                 pt.J070211FS8("7211Z")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－２（１－１）附表続紙", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -327,6 +329,7 @@ Partial Public Class JMENU2_K721
                 pt.J070211FS8("7212")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－２（１－２）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -408,6 +411,7 @@ Partial Public Class JMENU2_K721
                 pt.J070211FS8("7212Z")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－２（１－２）附表続紙", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -538,6 +542,7 @@ Partial Public Class JMENU2_K721
                 pt.J070211FS8("7213")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－２（１－３）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try

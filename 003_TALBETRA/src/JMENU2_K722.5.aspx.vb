@@ -334,7 +334,7 @@ Partial Public Class JMENU2_K722
             pt.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
             pt.gdiv = gdiv
             ' Steps S1 to S8 run in order, and the first exception skips the rest. The error is
-            ' only shown, so the print or CSV steps below still run. pt is closed either way.
+            ' shown and the handler ends, so the print or CSV steps below do not run. pt is closed either way.
             Try
                 pt.J070221FS1(Mn.複保F, "7221")
                 pt.J070221FS2(Mn.複保F, "7221")
@@ -346,6 +346,7 @@ Partial Public Class JMENU2_K722
                 pt.J070221FS8("7221")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－２（２－１）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -460,6 +461,7 @@ Partial Public Class JMENU2_K722
                 pt.J070221FS8("7222")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－２（２－２）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -570,6 +572,7 @@ Partial Public Class JMENU2_K722
                 pt.J070221FS8("7223")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－２（２－３）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try

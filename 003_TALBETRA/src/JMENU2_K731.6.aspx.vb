@@ -68,7 +68,7 @@ Partial Public Class JMENU2_K731
             pt.gdiv = gdiv
 
             ' The eight steps run in sequence, and the first one that throws skips the rest. The
-            ' error is shown but not rethrown, so the print or CSV block below still runs. Finally
+            ' error is shown and the handler ends, so the print or CSV block below does not run. Finally
             ' closes pt in either case.
             Try
                 pt.J070311FS1(Mn.複保F, "7314")
@@ -81,6 +81,7 @@ Partial Public Class JMENU2_K731
                 pt.J070311FS8("7314")
             Catch ue As Exception
                 JMsgBox("準備処理　様式７－３（１－４）附表", ue.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -241,7 +242,7 @@ Partial Public Class JMENU2_K731
             pt.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
             pt.gdiv = gdiv
 
-            ' A failing step is only reported; the print and CSV blocks below still run.
+            ' A failing step is reported and ends the handler; the print and CSV blocks below do not run.
             Try
                 pt.J070311FS1(Mn.複保F, "7315")
                 pt.J070311FS2(Mn.複保F, "7315")
@@ -253,6 +254,7 @@ Partial Public Class JMENU2_K731
                 pt.J070311FS8("7315")
             Catch ue As Exception
                 JMsgBox("準備処理　様式７－３（１－５）附表", ue.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -401,7 +403,7 @@ Partial Public Class JMENU2_K731
             pt.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
             pt.gdiv = gdiv
 
-            ' A failing step is only reported; printing or export continues.
+            ' A failing step is reported and ends the handler; printing or export does not follow.
             Try
                 pt.J070311FS1(Mn.複保F, "7316")
                 pt.J070311FS2(Mn.複保F, "7316")
@@ -413,6 +415,7 @@ Partial Public Class JMENU2_K731
                 pt.J070311FS8("7316")
             Catch ue As Exception
                 JMsgBox("準備処理　様式７－３（１－６）附表", ue.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -561,7 +564,7 @@ Partial Public Class JMENU2_K731
             pt.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
             pt.gdiv = gdiv
 
-            ' A failing step is only reported; printing or export continues.
+            ' A failing step is reported and ends the handler; printing or export does not follow.
             Try
                 pt.J070311FS1(Mn.複保F, "7317")
                 pt.J070311FS2(Mn.複保F, "7317")
@@ -573,6 +576,7 @@ Partial Public Class JMENU2_K731
                 pt.J070311FS8("7317")
             Catch ue As Exception
                 JMsgBox("準備処理　様式７－３（１－７）附表", ue.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -725,7 +729,7 @@ Partial Public Class JMENU2_K731
             pt.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
             pt.gdiv = gdiv
 
-            ' A failing step is only reported; printing or export continues.
+            ' A failing step is reported and ends the handler; printing or export does not follow.
             Try
                 pt.J070311FS1(Mn.複保F, "7318")
                 pt.J070311FS2(Mn.複保F, "7318")
@@ -737,6 +741,7 @@ Partial Public Class JMENU2_K731
                 pt.J070311FS8("7318")
             Catch ue As Exception
                 JMsgBox("準備処理　様式７－３（１－８）附表", ue.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try

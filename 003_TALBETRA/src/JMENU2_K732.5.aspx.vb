@@ -419,7 +419,7 @@ Partial Public Class JMENU2_K732
             pt.gdiv = gdiv
 
             ' Preparation runs for both print and CSV of the appendix forms. A failed step is
-            ' reported through JMsgBox but does not stop the print or export below. Finally closes
+            ' reported through JMsgBox and ends the handler, so the print or export below does not run. Finally closes
             ' pt either way.
             Try
 
@@ -437,6 +437,7 @@ Partial Public Class JMENU2_K732
 
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－３（２－１）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
 
@@ -642,6 +643,7 @@ Partial Public Class JMENU2_K732
 
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－３（２－２）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
 
@@ -835,6 +837,7 @@ Partial Public Class JMENU2_K732
 
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－３（２－３）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
 

@@ -67,7 +67,7 @@ Partial Public Class JMENU2_K732
             pt.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
             pt.gdiv = gdiv
             ' A failure in any of these eight steps is shown by JMsgBox, and pt is still closed.
-            ' The print and CSV branches below run anyway.
+            ' The handler then ends, so the print and CSV branches below do not run.
             Try
                 ' FS1 to FS4 take Mn.複保F. FS5 to FS8 take only the form code.
                 pt.J070321FS1(Mn.複保F, "7324")
@@ -80,6 +80,7 @@ Partial Public Class JMENU2_K732
                 pt.J070321FS8("7324")
             Catch ex As Exception
                 Call JMsgBox("準備処理　様式７－３（２－４）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -220,6 +221,7 @@ Partial Public Class JMENU2_K732
                 pt.J070321FS8("7325")
             Catch ex As Exception
                 Call JMsgBox("準備処理　様式７－３（２－５）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -339,6 +341,7 @@ Partial Public Class JMENU2_K732
                 pt.J070321FS8("7326")
             Catch ex As Exception
                 Call JMsgBox("準備処理　様式７－３（２－６）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -460,6 +463,7 @@ Partial Public Class JMENU2_K732
                 pt.J070321FS8("7327")
             Catch ex As Exception
                 Call JMsgBox("準備処理　様式７－３（２－７）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -580,6 +584,7 @@ Partial Public Class JMENU2_K732
                 pt.J070321FS8("7328")
             Catch ex As Exception
                 Call JMsgBox("準備処理　様式７－３（２－８）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try

@@ -54,9 +54,9 @@ Partial Public Class JMENU2_K741
             pt.gﾈﾝｹﾞﾂ = gﾈﾝｹﾞﾂ
             pt.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
             pt.gdiv = gdiv
-            ' A failure in any of the eight staging steps is only shown as a message and is not
-            ' rethrown. pt is closed in Finally either way, and the print or CSV step below still
-            ' runs afterwards.
+            ' A failure in any of the eight staging steps is shown as a message and ends the
+            ' handler. pt is closed in Finally either way, and the print or CSV step below then does
+            ' not run.
             Try
                 pt.J070411FS1(Mn.複保F, "7414")
                 pt.J070411FS2(Mn.複保F, "7414")
@@ -68,6 +68,7 @@ Partial Public Class JMENU2_K741
                 pt.J070411FS8("7414")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－４（１－４）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -201,6 +202,7 @@ Partial Public Class JMENU2_K741
                 pt.J070411FS8("7415")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－４（１－５）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -318,6 +320,7 @@ Partial Public Class JMENU2_K741
                 pt.J070411FS8("7416")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－４（１－６）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -436,6 +439,7 @@ Partial Public Class JMENU2_K741
                 pt.J070411FS8("7417")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－４（１－７）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
@@ -555,6 +559,7 @@ Partial Public Class JMENU2_K741
                 pt.J070411FS8("7418")
             Catch ex As Exception
                 JMsgBox("準備処理　様式７－４（１－８）附表", ex.Message)
+                Exit Sub
             Finally
                 pt.Close()
             End Try
