@@ -357,12 +357,10 @@ Partial Public Class JMENU2
             Mn.複保F = 0
         End If
 
-        ' Each pass grows 選択F by one slot, so the array ends with upper bound 253 and slot 0 is
-        ' never written. The first pass cuts the array down to two slots. Values from an earlier
-        ' fill therefore survive only in slots 0 and 1, and any later slot whose box is missing
-        ' from the page stays 0.
+        ' 選択F is sized once to upper bound 253, keeping the values it holds; slot 0 is never
+        ' written. A slot whose box is missing from the page keeps its stored value.
+        ReDim Preserve Mn.選択F(選択数)
         For i As Integer = 1 To 選択数
-            ReDim Preserve Mn.選択F(i)
             ' The id is zero-padded to three digits: i = 7 gives "SEL_007" and i = 120 gives
             ' "SEL_120". Page.FindControl searches only the page's own naming container, so a box
             ' placed inside a nested container is not found and its slot is treated as missing.

@@ -346,11 +346,11 @@ Partial Public Class JMENU2_K711
         Else
             Mn.複保F = 0
         End If
-        ' ReDim Preserve inside the loop grows 選択F one slot at a time to an upper bound of 253;
-        ' index 0 is never used. Preserve keeps earlier values, so a number with no SEL_ control
-        ' keeps its value from the session.
+        ' ReDim Preserve sizes 選択F once to an upper bound of 253; index 0 is never used.
+        ' Preserve keeps earlier values, so a number with no SEL_ control keeps its value from
+        ' the session.
+        ReDim Preserve Mn.選択F(選択数)
         For I As Integer = 1 To 選択数
-            ReDim Preserve Mn.選択F(I)
             If CType(Me.Page.FindControl("SEL_" + I.ToString("000")), CheckBox) IsNot Nothing Then
                 Mn.選択F(I) = CInt(IIf(CType(Me.Page.FindControl("SEL_" + I.ToString("000")), CheckBox).Checked = True, 1, 0))
             End If

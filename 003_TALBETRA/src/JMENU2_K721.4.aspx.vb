@@ -155,10 +155,10 @@ Partial Public Class JMENU2_K721
 
 
         ' Scans the checkboxes SEL_001 to SEL_253. For example, idx 7 gives "SEL_007".
+        ' Sizes the array once to upper bound 選択数, index 0 unused. Preserve keeps the values
+        ' already there.
+        ReDim Preserve Mn.選択F(選択数)
         For idx = 1 To 選択数
-            ' Grows the array one slot per pass, so it ends with upper bound 選択数 and index 0
-            ' unused. Preserve keeps the values already there.
-            ReDim Preserve Mn.選択F(idx)
             ' A missing checkbox leaves that element unchanged, which is 0 for a newly added slot.
             If DirectCast(Me.Page.FindControl("SEL_" + idx.ToString("000")), CheckBox) Is Nothing Then
             Else

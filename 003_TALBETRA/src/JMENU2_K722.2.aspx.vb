@@ -349,8 +349,8 @@ Partial Public Class JMENU2_K722
         ' ReDim Preserve leaves the array with upper bound 253 even when the stored copy is
         ' shorter. Slots whose SEL_ control is absent keep their earlier value, and index 0 is
         ' never used.
+        ReDim Preserve Mn.選択F(選択数)
         For i As Integer = 1 To 選択数
-            ReDim Preserve Mn.選択F(i)
             If CType(Page.FindControl("SEL_" _
                                       & i.ToString("000")), CheckBox) Is Nothing = False Then
                 Mn.選択F(i) = CType(IIf(CType(Page.FindControl("SEL_" _

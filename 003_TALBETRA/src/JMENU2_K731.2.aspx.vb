@@ -328,8 +328,8 @@ Partial Public Class JMENU2_K731
         End If
         'SelectMNから選択画面に渡すための変数を格納
         Dim i As Integer
+        ReDim Preserve Mn.選択F(選択数)
         For i = 1 To 選択数
-            ReDim Preserve Mn.選択F(i)
             If CType(Page.FindControl("SEL_" & i.ToString("000")), CheckBox) Is Nothing Then
             Else
                 Mn.選択F(i) = IIf(CType(Page.FindControl("SEL_" & i.ToString("000")), CheckBox).Checked = True, 1, 0)

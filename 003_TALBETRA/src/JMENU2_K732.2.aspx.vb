@@ -349,8 +349,8 @@ Partial Public Class JMENU2_K732
             Mn.複保F = 0
         End If
 
+        ReDim Preserve Mn.選択F(選択数)
         For i As Integer = 1 To 選択数
-            ReDim Preserve Mn.選択F(i)
             ' A checkbox missing from the page keeps its earlier saved value.
             If CType(Me.Page.FindControl("SEL_" & i.ToString("000")), CheckBox) IsNot Nothing Then
                 Mn.選択F(i) = IIf(CType(Me.Page.FindControl("SEL_" & i.ToString("000")), CheckBox).Checked = True, 1, 0)

@@ -290,10 +290,10 @@ Partial Public Class JMENU2_K741
             Mn.複保F = 0
         End If
         '選択状況
+        ReDim Preserve Mn.選択F(選択数)
         For I As Integer = 1 To 選択数
             ' Preserve keeps the earlier flag for any SEL_ box not found. Only boxes that exist
             ' overwrite their slot with 1 or 0.
-            ReDim Preserve Mn.選択F(I)
             If CType(Me.Page.FindControl("SEL_" & I.ToString("000")), CheckBox) IsNot Nothing Then
                 Mn.選択F(I) = IIf(CType(Me.Page.FindControl("SEL_" & I.ToString("000")), CheckBox).Checked = True, 1, 0)
             End If
