@@ -163,7 +163,7 @@ Partial Public Class GFDMENU1
                         "TUKI ='" & gﾈﾝｹﾞﾂ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD =" & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ _
                         & " And DIV = 'G'", "") = "" Then
                 If cm.Refer("log情報", "ID", "TUKI ='" & gﾈﾝｹﾞﾂ & "' And 業務 = '事業月報' " &
-                            "And 動作内容 = '県への報告（成功）'", "") = "" Then
+                            "And 動作内容 = '都道府県への報告（成功）'", "") = "" Then
                     終了.OnClientClick = "return confirm('「ネットワーク報告」を行っていません。\n終了しますか？');"
                 Else
                     終了.OnClientClick = ""
@@ -316,8 +316,8 @@ Partial Public Class GFDMENU1
                 Dim Kensu As Integer = 0
                 Try
                     If DWNAME.Value.Length = 17 Then
-                        First月 = DWNAME.Value.Substring(7, 4) & "/" & DWNAME.Value.Substring(11, 2) & "/01"
-                        Last月 = DWNAME.Value.Substring(7, 4) & "/" & DWNAME.Value.Substring(11, 2) & "/01"
+                        First月 = CDate(DWNAME.Value.Substring(7, 4) & "/" & DWNAME.Value.Substring(11, 2) & "/01").ToString("yyyy\/MM\/dd")
+                        Last月 = CDate(DWNAME.Value.Substring(7, 4) & "/" & DWNAME.Value.Substring(11, 2) & "/01").ToString("yyyy\/MM\/dd")
                         Dim CHK As Boolean = False
                         If Not cm.Exist(1, 1, "状況F", "ﾌﾛｯﾋﾟｨf", "TCD=" & Decimal.Parse(wk_tcd) & " AND HCD=" & Decimal.Parse(wk_hcd) & " AND TUKI = '" & First月 & "' AND DIV='G'") Then
                             CHK = True
@@ -349,7 +349,7 @@ Partial Public Class GFDMENU1
                     Dim up_path As String = System.Configuration.ConfigurationManager.AppSettings("UpPath")
 
                     If Not String.Equals(DWPATH.Value, CType(Session.Item("GFDMENU1_DWPATH"), String)) Then Exit Try
-                    System.IO.File.Copy(DWPATH.Value, up_path & "\" & DWNAME.Value, True)
+                    System.IO.File.Copy(DWPATH.Value, up_path & "\" & System.IO.Path.GetFileName(DWNAME.Value), True)
 
                     gclass1.GS完(CInt(wk_tcd), CInt(wk_hcd), CDate(First月), CDate(Last月))
                     If First月 = Last月 Then
@@ -438,6 +438,10 @@ Partial Public Class GFDMENU1
                     End If
                 Catch ex As Threading.ThreadAbortException
                 Catch ex As System.Exception
+                    Response.ClearHeaders()
+                    Response.ContentEncoding = Encoding.UTF8
+                    MSG_STR.Value = "データ出力処理に失敗しました。" & vbCrLf & ex.Message
+                    MSG_KBN.Value = "1"
                     cm.Log_Put(userid.Value, 年度_SV.Value, wk_start, HNAME.Text, "事業月報",
                         "データ出力処理（失敗）", "") 'Log書込み
                 End Try
