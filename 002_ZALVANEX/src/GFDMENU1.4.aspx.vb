@@ -553,9 +553,9 @@ Partial Public Class GFDMENU1
         出力チェック = False
         tc = Val(TCD.Text).ToString("00")
         hc = Val(HCD.Text).ToString("000")
-        ' Insurer code 0 or blank becomes an empty string. In the 運用 not "1" path this skips the
+        ' Outside 運用 "1", insurer code 0 or blank becomes an empty string, which skips the
         ' per-insurer status checks.
-        If hc = "000" Then hc = ""
+        If hc = "000" And 運用.Value <> "1" Then hc = ""
 
         fmd = $"{開始年月.Text}/01"
         tod = $"{終了年月.Text}/01"
