@@ -22,6 +22,7 @@ Partial Public Class GFDMENU1
         Dim FPData As New FPDCLASSg
         Dim dbConnect As Boolean = False
         Dim tran_flg As Boolean = False
+        Dim sWrite As StreamWriter = Nothing
         '2020/06/16 月報A表・C表など2件同時押すとエラー発生
         出力市町村 = False
 
@@ -282,7 +283,6 @@ Partial Public Class GFDMENU1
                 Exit Function
             End If
             ' ダウンロード用ファイルオープン
-            Dim sWrite As StreamWriter
             Dim strFileName As String = "DATA"
             ' Code page 932 is Shift_JIS, so both the fixed-width and the CSV output are written
             ' in that encoding.
@@ -435,9 +435,9 @@ Partial Public Class GFDMENU1
                 If 開始年月.Text = 終了年月.Text Then
                     ' Example: Tcd "05", Hcd "123" and 2009/02 give dg05123200902.lzh; the range
                     ' 2009/02 to 2009/03 gives dg05123200902200903.lzh.
-                    fStr1 = "dg" & Integer.Parse(Tcd).ToString("00") & Integer.Parse(Hcd).ToString("000") & Date.Parse(fStr).ToString("yyyyMM") & ".lzh"
+                    fStr1 = "dg" & Integer.Parse(Tcd).ToString("00") & Val(Hcd).ToString("000") & Date.Parse(fStr).ToString("yyyyMM") & ".lzh"
                 Else
-                    fStr1 = "dg" & Integer.Parse(Tcd).ToString("00") & Integer.Parse(Hcd).ToString("000") & Date.Parse(fStr).ToString("yyyyMM") & Date.Parse(tStr).ToString("yyyyMM") & ".lzh"
+                    fStr1 = "dg" & Integer.Parse(Tcd).ToString("00") & Val(Hcd).ToString("000") & Date.Parse(fStr).ToString("yyyyMM") & Date.Parse(tStr).ToString("yyyyMM") & ".lzh"
                 End If
 
                 strFileName = fStr1
@@ -475,7 +475,7 @@ Partial Public Class GFDMENU1
                 ' points at it.
                 SkipFileName = "/DATA_" & Tcd & Hcd & "_" & DateTime.Now.ToString("yyyyMMdd") & "_" & DateTime.Now.ToString("HHmmss") & DateTime.Now.Millisecond.ToString("000")
 
-                File.Copy(WorkDir & "\" & DownFileName & "/" & fStr1, WorkDir & "\" & DownFileName & "\" & SkipFileName, True)
+                If ret = 0 Then File.Copy(WorkDir & "\" & DownFileName & "/" & fStr1, WorkDir & "\" & DownFileName & "\" & SkipFileName, True)
                 File.Delete(WorkDir & "\" & DownFileName & "\" & fStr1)
                 ' A failed archive returns False without a log entry and without setting DWNAME or
                 ' DWPATH.
@@ -527,6 +527,9 @@ Partial Public Class GFDMENU1
         Finally
             ' Runs on every exit, including the early returns for no data and for a failed
             ' archive.
+            If sWrite IsNot Nothing Then
+                sWrite.Close()
+            End If
             If dbConnect = True Then
                 FPData.db.Disconnect()
             End If
