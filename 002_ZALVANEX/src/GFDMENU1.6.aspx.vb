@@ -201,14 +201,17 @@ Partial Public Class GFDMENU1
             TWK_EDYM = Me.終了年月.Text & "/01"
 
             Dim hkmoto As String = ""
+            Dim exdir As String = www_path
 
             If Me.圧縮ファイル.Checked = True Then
                 hkmoto = UPFILE(0).MOTO
+                exdir = www_path & filnonam.Substring(0, filnonam.Length - 4)
+                Directory.CreateDirectory(exdir)
                 If filnonam.Substring(filnonam.Length - 4, 4).ToLower.Equals(".lzh") Then
                     Dim e As String = Chr(&H22) & "e" & Chr(&H22)
                     Dim fparam As String = Chr(&H22) & "-a1 -r2 -jp0 -c1 -m1 -n1" & Chr(&H22)
                     Dim fmoto As String = Chr(&H22) & www_path & filnonam & Chr(&H22)
-                    Dim fsaki As String = Chr(&H22) & www_path & Chr(&H22)
+                    Dim fsaki As String = Chr(&H22) & exdir & Chr(&H22)
                     Dim fp As Process = Process.Start(HttpContext.Current.Server.MapPath("./") & "/bin/LHA32.EXE", e & " " & fparam & " " & fmoto & " " & fsaki)
                     fp.WaitForExit()
                     Dim fpExitCode As Long = fp.ExitCode
@@ -222,7 +225,7 @@ Partial Public Class GFDMENU1
                     End If
                 ElseIf filnonam.Substring(filnonam.Length - 4, 4).ToLower.Equals(".zip") Then
                     Dim source As String = www_path & filnonam
-                    Dim destination As String = www_path
+                    Dim destination As String = exdir
                     Using archive As ZipArchive = ZipFile.Open(source, ZipArchiveMode.Read, System.Text.Encoding.GetEncoding("shift_jis"))
                         Dim baseDir As String = Directory.CreateDirectory(destination).FullName
                         If Not baseDir.EndsWith(Path.DirectorySeparatorChar.ToString()) Then
@@ -245,7 +248,8 @@ Partial Public Class GFDMENU1
                 '解凍したファイルを削除する
                 System.IO.File.Delete(www_path & filnonam)
                 filnonam = "\" & "DATA_" & TWK_TCD & TWK_HCD & "_" & Date.Now.ToString("yyyyMMdd") & "_" & Date.Now.ToString("HHmmss") & Date.Now.Millisecond.ToString("000") & "up"
-                System.IO.File.Move(www_path & "/DATA", www_path & filnonam)
+                System.IO.File.Move(exdir & "/DATA", www_path & filnonam)
+                Directory.Delete(exdir, True)
             Else
                 If Me.形式2.Checked = True Then
                     Dim fifoemoto As String = filnonam
@@ -258,8 +262,9 @@ Partial Public Class GFDMENU1
                     filnonam = "/DATA_" & TWK_TCD & TWK_HCD & "_" & Date.Now.ToString("yyyyMMdd") & "_" & Date.Now.ToString("HHmmss") & Date.Now.Millisecond.ToString("000") & "up"
 
                     Dim fifoeprint As New StreamWriter(www_path & filnonam, False, fifoereadx)
+                    Try
                     fifoehtml = Split(fifoeoutcsvdefine, ControlChars.CrLf)
-                    For shtmp = 0 To UBound(fifoehtml) - 1
+                    For shtmp = 0 To UBound(fifoehtml) - If(fifoehtml(UBound(fifoehtml)).Length = 0, 1, 0)
                         Dim html() As String = Split(fifoehtml(shtmp), ",")
                         Dim rec As String = ""
                         For i = 0 To html.Length - 1
@@ -312,7 +317,9 @@ Partial Public Class GFDMENU1
                         Next
                         fifoeprint.WriteLine(rec)
                     Next
-                    fifoeprint.Close()
+                    Finally
+                        fifoeprint.Close()
+                    End Try
                 End If
 
                 'レコード長の取得
