@@ -1581,7 +1581,7 @@ Public Class GPRINT
     ''' </summary>
     Private Sub JMsgBox2(ByVal pMsg1 As String, ByVal pMsg2 As String)
         Dim Msg As String
-        pMsg2 = pMsg2.Replace(vbCr, "").Replace(vbLf, "").Replace("'", "").Replace("""", "")
+        pMsg2 = pMsg2.Replace("\", "\\").Replace(vbCr, "").Replace(vbLf, "").Replace("'", "").Replace("""", "")
         Msg = "alert('" & pMsg1 & "\n" & pMsg2 & "');window.close();"
         ' The key is fixed, so only the first alert registered in a request is kept.
         ClientScript.RegisterClientScriptBlock(Me.GetType(), "Error", Msg, True)
