@@ -566,7 +566,7 @@ Public Class H_CHK完
                 End If
                 cn.CommitTransaction()
                 cn.Disconnect()
-                rtn_flg = True
+                rtn_flg = False
             End If
             ' An empty return target falls back to GMENU11.aspx.
             If gmenu = "" Then
@@ -574,6 +574,8 @@ Public Class H_CHK完
             Else
                 Response.Redirect(gmenu)
             End If
+        Catch ex As System.Threading.ThreadAbortException
+            Throw
         Catch ex As Exception
             If rtn_flg Then
                 cn.RollbackTransaction()
