@@ -26,6 +26,8 @@ Partial Public Class NET読選G
         tcdIni = Val(TCD_INI.Value)
 
         Dim lastHcd As Integer = Val(LAST_HCD.Value)
+        Dim nowPageOrg As String = NOW_PAGE.Value
+        Dim lastHcdOrg As String = LAST_HCD.Value
         Try
             Odbc.Connect("kokuho", "kokuho", "DB_PASSWORD", -1)
             ' Set only after Connect succeeds, so Finally never disconnects a connection that was
@@ -135,7 +137,11 @@ Partial Public Class NET読選G
                 End If
 
                 '   入力情報の更新 
-                Call GAMEN_UPDATE()
+                If Not GAMEN_UPDATE() Then
+                    NOW_PAGE.Value = nowPageOrg
+                    LAST_HCD.Value = lastHcdOrg
+                    Exit Function
+                End If
                 '   表示処理 
                 sql = ""
                 sql = sql & "SELECT * FROM ﾈｯﾄﾜｰｸＦ"
