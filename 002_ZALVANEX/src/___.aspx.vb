@@ -28,6 +28,7 @@ Public Class 実行中
     Dim pdfpath As String()
     Dim cnt As Integer = 0
     Dim ZeroErrorYoshiki As New List(Of ErrorYoshikiInfo)()
+    Private Shared ReadOnly DwnResults As New System.Collections.Concurrent.ConcurrentDictionary(Of String, Object)()
 
     Structure ErrorYoshikiInfo
         Sub New(Hno As Integer, YoshikiName As String)
@@ -88,11 +89,18 @@ Public Class 実行中
         Dim ResultFile2 As String = ViewState("ResultFile")      'function4で作成された月報の一時ファイル2018/8/3編集
         retstr = cm2.TaskRead(ResultFile2)
         If retstr <> "" Then
+            Dim dwnInfo As Object = Nothing
+            If DwnResults.TryRemove(ResultFile2, dwnInfo) Then
+                If Not Session("DWNLOAD") Is Nothing Then
+                    Session.Remove("DWNLOAD")
+                End If
+                Session.Add("DWNLOAD", dwnInfo)
+            End If
             Dim arRes As String() = retstr.Split(",")
             If arRes.Length < 3 Then
                 Err_Rtn("実行処理,変更決定実行処理エラー", arRes(1))
             Else
-                Response.Redirect(arRes(2))
+                Response.Redirect(arRes(arRes.Length - 1))
             End If
         End If
         If lbMess2.Text.Length < 10 Then
@@ -103,9 +111,13 @@ Public Class 実行中
     End Sub
     Private Sub Task_Run(pPara As String())
         Dim retstr As String = ""
-        Task.Run(Sub()
-                     retstr = Check_Main(pPara)
-                 End Sub).Wait()
+        Try
+            Task.Run(Sub()
+                         retstr = Check_Main(pPara)
+                     End Sub).Wait()
+        Catch ex As Exception
+            cm2.TaskWrite("9," & ex.GetBaseException().Message & ",CSV選択画面.aspx", pPara(9))
+        End Try
     End Sub
 
 
@@ -493,9 +505,10 @@ Public Class 実行中
                             'CSV出力時点で、第二引数に'%'を拾った場合、文字列の頭のゼロが保護されないため一部編集 2019/09/10
                             Select Case True
                                 Case srccol(dc).ToUpper Like "NENDO", srccol(dc).ToUpper Like "TUKI", srccol(dc).ToUpper Like "開始年月日", srccol(dc).ToUpper Like "CDATE", srccol(dc).ToUpper Like "FDATE"
-                                    If Not IsDBNull(drow(srccol(dc))) Then
-                                        If drow(srccol(dc)) <> "" Then
-                                            strCSV = strCSV & Date.Parse(drow(srccol(dc))).ToString("yyyy/MM/dd")
+                                    Dim dcol As String = If(srccol(dc).ToUpper = "NENDO" OrElse srccol(dc).ToUpper = "TUKI", srccol(dc), srctable(dc))
+                                    If Not IsDBNull(drow(dcol)) Then
+                                        If drow(dcol) <> "" Then
+                                            strCSV = strCSV & Date.Parse(drow(dcol)).ToString("yyyy/MM/dd")
                                         Else
                                             strCSV = strCSV & "" & ""
                                         End If
@@ -543,14 +556,11 @@ Public Class 実行中
             eline = DWNName & "を出力しました。"
 
             '実行中.aspx連携 2018/10/20
-            If Not Session("DWNLOAD") Is Nothing Then
-                Session.Remove("DWNLOAD")
-            End If
             Dim tmpDWNLOADInfo As New cls共有
             tmpDWNLOADInfo.DWNFILE.Initialize()
             tmpDWNLOADInfo.DWNFILE.DWNNAME = filename
             tmpDWNLOADInfo.DWNFILE.DWNPATH = strPath & strFileName
-            Session.Add("DWNLOAD", tmpDWNLOADInfo.DWNFILE)
+            DwnResults(pPara(9)) = tmpDWNLOADInfo.DWNFILE
             '実行中.aspx連携ここまで 2018/10/20
 
         Catch ex As Exception
