@@ -93,7 +93,7 @@ Public Class 月報メモ
     Private gchkkey As String
     ''' <summary>
     ''' This page uses slot 0 for the token it is about to write and slot 8 for the token last read
-    ''' or written. The array travels between postbacks in Session("UpdChk").
+    ''' or written. The array travels between postbacks in ViewState("UpdChk").
     ''' </summary>
     Private gupdchk(8) As String
 
@@ -132,12 +132,12 @@ Public Class 月報メモ
         gchkkey = "0000" & gﾈﾝｹﾞﾂ.ToString("yyyyMM") & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString("d2") & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("d3") & "01"
 
         '更新チェック用
-        If Not Session("UpdChk") Is Nothing Then
-            gupdchk = CType(Session("UpdChk"), String())
+        If Not ViewState("UpdChk") Is Nothing Then
+            gupdchk = CType(ViewState("UpdChk"), String())
         End If
 
         ' The row is read only on first display. On postbacks the memo text comes from the posted
-        ' form and the token comes from Session.
+        ' form and the token comes from ViewState.
         If Not IsPostBack Then
             年月.ReadOnly = True
             年月.Text = cm.GetWareki(gﾈﾝｹﾞﾂ.ToString("yyyyMMdd")) & "年" & gﾈﾝｹﾞﾂ.ToString("M月")
@@ -286,7 +286,7 @@ Public Class 月報メモ
             ' The new token becomes the expected one only after commit, so a second save from the
             ' same window still matches. On rollback the old token stays.
             gupdchk(8) = gupdchk(0)
-            Session("UpdChk") = gupdchk
+            ViewState("UpdChk") = gupdchk
 
             Data_Update = True
         Catch ex As Exception
@@ -333,10 +333,10 @@ Public Class 月報メモ
         '-----------------------------------------------------------------------------------
         MOJI.Text = IIf(Not IsDBNull(Rd("tb1_MOJI")), Rd("tb1_MOJI"), "")
         gupdchk(0) = ""
-        ' This token is the WHERE condition for the next update. It is kept in Session because
+        ' This token is the WHERE condition for the next update. It is kept in ViewState because
         ' postbacks do not re-read the row.
         gupdchk(8) = CType(Rd("tb1_UPDCHK"), String)
-        Session("UpdChk") = gupdchk
+        ViewState("UpdChk") = gupdchk
         Return True
     End Function
 
