@@ -77,8 +77,8 @@ Partial Public Class ClsCheck
         sqlstr = sqlstr & ", tb1.J0105 As tb1_J0105"
 
         ' The two columns are added in SQL because check EJ0B010 compares J0011 with their total.
-        ' If either column is null, the sum is null and is later treated as 0.
-        sqlstr = sqlstr & ", tb2.J1012+tb2.J1032 As tb2_J1012W"
+        ' A null column counts as 0 in the total.
+        sqlstr = sqlstr & ", COALESCE(tb2.J1012,0)+COALESCE(tb2.J1032,0) As tb2_J1012W"
         sqlstr = sqlstr & ", tb2.J1062 As tb2_J1062"
         sqlstr = sqlstr & ", tb2.J1082 As tb2_J1082"
 
