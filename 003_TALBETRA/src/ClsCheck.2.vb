@@ -400,15 +400,17 @@ Partial Public Class ClsCheck
         Dim SQLtxt As String = ""
         HJERR作 = False
         Try
-            ' The error master is loaded only on the first call for this instance, so a later
-            ' change to gﾈﾝﾄﾞ does not reload it.
+            ' The error master is loaded only on the first successful call for this instance, so
+            ' a later change to gﾈﾝﾄﾞ does not reload it.
             If INIT_FLG = False Then
-                INIT_FLG = True
-                errmast.Columns.Add("年度", GetType(System.DateTime))
-                errmast.Columns.Add("errcd", GetType(String))
-                errmast.Columns.Add("level", GetType(Integer))
-                errmast.Columns.Add("対象項目", GetType(String))
-                errmast.Columns.Add("ﾁｪｯｸ内容", GetType(String))
+                If errmast.Columns.Count = 0 Then
+                    errmast.Columns.Add("年度", GetType(System.DateTime))
+                    errmast.Columns.Add("errcd", GetType(String))
+                    errmast.Columns.Add("level", GetType(Integer))
+                    errmast.Columns.Add("対象項目", GetType(String))
+                    errmast.Columns.Add("ﾁｪｯｸ内容", GetType(String))
+                End If
+                errmast.Rows.Clear()
                 Dim dr As System.Data.DataRow
                 SQLtxt = ""
                 SQLtxt &= "SELECT * FROM HJERRMST"
@@ -432,6 +434,7 @@ Partial Public Class ClsCheck
                 errmast.AcceptChanges()
                 HAFR.Dispose()
                 HAFR = Nothing
+                INIT_FLG = True
             End If
 
             ' Returns False when there is no work data or its first cell was never set.
@@ -508,7 +511,8 @@ Partial Public Class ClsCheck
                         SQLtxt &= ",'" & Replace(HJERRW(5 + 80 + 80 + j, i), "'", "''") & "'"
                         SQLtxt &= ",'" & Replace(HJERRW(5 + 80 + 80 + 80 + j, i), "'", "''") & "'"
                         SQLtxt &= ")"
-                        dbj.ExecuteSql2(SQLtxt)
+                        Using insRd As OdbcDataReader = dbj.ExecuteSql2(SQLtxt)
+                        End Using
 
                     End If
 
