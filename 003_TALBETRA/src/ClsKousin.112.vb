@@ -170,11 +170,11 @@ Partial Public Class ClsKousin
                 While rs10.Read
                     WDIV = rs10.Item("tb2_DIV")
                     SQL = "UPDATE JISY07001 SET "
-                    SQL += " J1001" & WDIV.ToString("d2") & "='" + rs10.Item("tb2_J0001") + "'"
-                    SQL += ",J1002" & WDIV.ToString("d2") & "='" + rs10.Item("tb2_J0002") + "'"
-                    SQL += ",J1003" & WDIV.ToString("d2") & "='" + rs10.Item("tb2_J0003") + "'"
-                    SQL += ",J1004" & WDIV.ToString("d2") & "='" + rs10.Item("tb2_J0004") + "'"
-                    SQL += ",J1040" & WDIV.ToString("d2") & "='" + rs10.Item("tb2_J0040") + "'"
+                    SQL += " J1001" & WDIV.ToString("d2") & "='" + rs10.Item("tb2_J0001").ToString.Replace("'", "''") + "'"
+                    SQL += ",J1002" & WDIV.ToString("d2") & "='" + rs10.Item("tb2_J0002").ToString.Replace("'", "''") + "'"
+                    SQL += ",J1003" & WDIV.ToString("d2") & "='" + rs10.Item("tb2_J0003").ToString.Replace("'", "''") + "'"
+                    SQL += ",J1004" & WDIV.ToString("d2") & "='" + rs10.Item("tb2_J0004").ToString.Replace("'", "''") + "'"
+                    SQL += ",J1040" & WDIV.ToString("d2") & "='" + rs10.Item("tb2_J0040").ToString.Replace("'", "''") + "'"
                     SQL += ",J1041" & WDIV.ToString("d2") & "=" & rs10.Item("tb2_J0041")
                     SQL += ",J1044" & WDIV.ToString("d2") & "=" & rs10.Item("tb2_J0044")
                     SQL += ",J1045" & WDIV.ToString("d2") & "=" & String.Format("{0:###########0}", cm.Round(rs10.Item("tb2_J0041") * rs10.Item("tb2_J0044"), 0, 1))
