@@ -388,7 +388,7 @@ Partial Public Class ClsKousin
     ''' it''s.
     ''' </summary>
     Private Function EscapeQuotes(value As Object) As String
-        Return CStr(value).Replace("'", "''")
+        Return Convert.ToString(value).Replace("'", "''")
     End Function
 
 #End Region
