@@ -203,11 +203,11 @@ Partial Public Class ClsKousin
                     ' to 09. For example, DIV 12 gives 3, so the values go into J200103, J204103,
                     ' J204503 and the other columns ending in 03.
                     Dim J2NO As Integer = CInt(RS_J210("tb2_DIV") - 9)
-                    S_SQL += ",J2001" & J2NO.ToString("d2") & "='" & RS_J210("tb2_J0001") & "'"
-                    S_SQL += ",J2002" & J2NO.ToString("d2") & "='" & RS_J210("tb2_J0002") & "'"
-                    S_SQL += ",J2003" & J2NO.ToString("d2") & "='" & RS_J210("tb2_J0003") & "'"
-                    S_SQL += ",J2004" & J2NO.ToString("d2") & "='" & RS_J210("tb2_J0004") & "'"
-                    S_SQL += ",J2040" & J2NO.ToString("d2") & "='" & RS_J210("tb2_J0040") & "'"
+                    S_SQL += ",J2001" & J2NO.ToString("d2") & "='" & RS_J210("tb2_J0001").ToString().Replace("'", "''") & "'"
+                    S_SQL += ",J2002" & J2NO.ToString("d2") & "='" & RS_J210("tb2_J0002").ToString().Replace("'", "''") & "'"
+                    S_SQL += ",J2003" & J2NO.ToString("d2") & "='" & RS_J210("tb2_J0003").ToString().Replace("'", "''") & "'"
+                    S_SQL += ",J2004" & J2NO.ToString("d2") & "='" & RS_J210("tb2_J0004").ToString().Replace("'", "''") & "'"
+                    S_SQL += ",J2040" & J2NO.ToString("d2") & "='" & RS_J210("tb2_J0040").ToString().Replace("'", "''") & "'"
                     S_SQL += ",J2041" & J2NO.ToString("d2") & "=" & w_J0041
                     S_SQL += ",J2044" & J2NO.ToString("d2") & "=" & w_J0044
                     ' For example, J0041 = 1200 and J0044 = 0.1234 give a product of 148.08 before
