@@ -136,31 +136,31 @@ Partial Public Class ClsKousin
                     ' J0001 to J0010 are always overwritten from JISY08F121, even for hand-entered
                     ' rows. They become empty strings when no reference row exists.
                     strSQL = "UPDATE JISY08F11B SET "
-                    strSQL = strSQL & " J0001 =  '" & (wstrDSEQ) & "'"
-                    strSQL = strSQL & ",J0002 =  '" & (Refer("JISY08F121", "J0002", _
+                    strSQL = strSQL & " J0001 =  '" & Replace(wstrDSEQ, "'", "''") & "'"
+                    strSQL = strSQL & ",J0002 =  '" & Replace(Refer("JISY08F121", "J0002", _
                          "NENDO = '" & dataReader("tb1_NENDO") & "'" & " And " _
                         & "TCD" & " = " & (dataReader("tb1_TCD")) & " And " _
                         & "HCD" & " = " & (dataReader("tb1_HCD")) & " And " _
                         & "DIV" & " = " & (dataReader("tb1_DIV")) _
-                        , "")) & "'"
-                    strSQL = strSQL & ",J0003 =  '" & (Refer("JISY08F121", "J0003", _
+                        , ""), "'", "''") & "'"
+                    strSQL = strSQL & ",J0003 =  '" & Replace(Refer("JISY08F121", "J0003", _
                          "NENDO = '" & dataReader("tb1_NENDO") & "'" & " And " _
                         & "TCD" & " = " & (dataReader("tb1_TCD")) & " And " _
                         & "HCD" & " = " & (dataReader("tb1_HCD")) & " And " _
                         & "DIV" & " = " & (dataReader("tb1_DIV")) _
-                        , "")) & "'"
-                    strSQL = strSQL & ",J0004 =  '" & (Refer("JISY08F121", "J0004", _
+                        , ""), "'", "''") & "'"
+                    strSQL = strSQL & ",J0004 =  '" & Replace(Refer("JISY08F121", "J0004", _
                          "NENDO = '" & dataReader("tb1_NENDO") & "'" & " And " _
                         & "TCD" & " = " & (dataReader("tb1_TCD")) & " And " _
                         & "HCD" & " = " & (dataReader("tb1_HCD")) & " And " _
                         & "DIV" & " = " & (dataReader("tb1_DIV")) _
-                        , "")) & "'"
-                    strSQL = strSQL & ",J0010 =  '" & (Refer("JISY08F121", "J0010", _
+                        , ""), "'", "''") & "'"
+                    strSQL = strSQL & ",J0010 =  '" & Replace(Refer("JISY08F121", "J0010", _
                          "NENDO = '" & dataReader("tb1_NENDO") & "'" & " And " _
                         & "TCD" & " = " & (dataReader("tb1_TCD")) & " And " _
                         & "HCD" & " = " & (dataReader("tb1_HCD")) & " And " _
                         & "DIV" & " = " & (dataReader("tb1_DIV")) _
-                        , "")) & "'"
+                        , ""), "'", "''") & "'"
                     ' For example, J0011 5000, J0012 800, J0014 1000 and J0015 200 give 3000.
                     strSQL = strSQL & ",J0013 =  " & (wJ0011 - wJ0012 - wJ0014 - wJ0015)
                     strSQL = strSQL & ",J0017 =  " & (wJ0017)
