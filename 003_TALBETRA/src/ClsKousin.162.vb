@@ -72,7 +72,7 @@ Partial Public Class ClsKousin
                     Dim u_率 As Decimal = If(u_HCD >= 1 And u_HCD <= 299, Refer2("基礎率", "率", "年度 = '" & u_NENDO & "' And 区分コード = 09", ""),
                                              If(u_HCD >= 300 And u_HCD <= 887, Refer2("基礎率", "率", "年度 = '" & u_NENDO & "' And 区分コード = 13", ""), 0))
 
-                    Dim u_調整率 As Decimal = Refer2("附表事業名", "調整率", "NENDO = '" & u_NENDO & "' And 区分 = 2 And CD = '" & u_J0001 & "'", "")
+                    Dim u_調整率 As Decimal = Refer2("附表事業名", "調整率", "NENDO = '" & u_NENDO & "' And 区分 = 2 And CD = '" & u_J0001.Replace("'", "''") & "'", "")
 
                     '推進支援補助金概算交付額
                     Dim u_推進支援補助金概算交付額 As Decimal = String.Format("{0:###,###,###,##0}", cm.Round((u_J0011 - u_J0014) * u_調整率, 0, 1))
@@ -110,7 +110,7 @@ Partial Public Class ClsKousin
                     ' J0019 receives the amount picked by DIV: 1–15 the estimate, 16–30 K5, and
                     ' any other value K6.
                     Dim J07021FSQL As String = "UPDATE JISY08F221 SET "
-                    J07021FSQL = J07021FSQL & " J0001 =  '" & u_J0001 & "'"
+                    J07021FSQL = J07021FSQL & " J0001 =  '" & u_J0001.Replace("'", "''") & "'"
                     ' A non-empty code is split into three two-character parts, so it needs at
                     ' least six characters; a shorter one makes Substring throw and ends the run
                     ' through the Catch.
@@ -119,13 +119,13 @@ Partial Public Class ClsKousin
                         J07021FSQL = J07021FSQL & ",J0003 =  ''"
                         J07021FSQL = J07021FSQL & ",J0004 =  ''"
                     Else
-                        J07021FSQL = J07021FSQL & ",J0002 =  '" & u_J0001.Substring(0, 2) & "'"
-                        J07021FSQL = J07021FSQL & ",J0003 =  '" & u_J0001.Substring(2, 2) & "'"
-                        J07021FSQL = J07021FSQL & ",J0004 =  '" & u_J0001.Substring(4, 2) & "'"
+                        J07021FSQL = J07021FSQL & ",J0002 =  '" & u_J0001.Substring(0, 2).Replace("'", "''") & "'"
+                        J07021FSQL = J07021FSQL & ",J0003 =  '" & u_J0001.Substring(2, 2).Replace("'", "''") & "'"
+                        J07021FSQL = J07021FSQL & ",J0004 =  '" & u_J0001.Substring(4, 2).Replace("'", "''") & "'"
                     End If
 
 
-                    J07021FSQL = J07021FSQL & ",J0010 =  '" & Refer("附表事業名", "中名称", "NENDO = '" & u_NENDO & "' And 区分 = 2 And CD = '" & u_J0001 & "'", "") & "'"
+                    J07021FSQL = J07021FSQL & ",J0010 =  '" & Convert.ToString(Refer("附表事業名", "中名称", "NENDO = '" & u_NENDO & "' And 区分 = 2 And CD = '" & u_J0001.Replace("'", "''") & "'", "")).Replace("'", "''") & "'"
                     J07021FSQL = J07021FSQL & ",J0013 =  " & (u_J0011 - u_J0012 - u_J0014 - u_J0015)
                     J07021FSQL = J07021FSQL & ",J0017 =  " & u_調整率
                     J07021FSQL = J07021FSQL & ",J0018 =  " & u_推進支援補助金概算交付額
