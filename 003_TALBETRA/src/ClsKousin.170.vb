@@ -140,7 +140,7 @@ Partial Public Class ClsKousin
         Catch ex As Exception
             Throw New Exception("J07025F更1 " & ex.Message, ex)
         Finally
-            rs.Dispose() : rs = Nothing
+            If rs IsNot Nothing Then rs.Dispose() : rs = Nothing
         End Try
 
         Return Ret
