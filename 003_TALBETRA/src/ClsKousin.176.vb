@@ -124,7 +124,7 @@ Partial Public Class ClsKousin
                         SQLUPDATE += ",J0003 =  '" & 事業所整理番号.Substring(2, 2).Replace("'", "''") & "'"
                         SQLUPDATE += ",J0004 =  '" & 事業所整理番号.Substring(4, 2).Replace("'", "''") & "'"
                     End If
-                    SQLUPDATE += ",J0010 =  '" & Refer("附表事業名", "中名称", "NENDO = '" & 年度 & "' And 区分 = 2 And CD = '" & 事業所整理番号SQL & "'", "") & "'"
+                    SQLUPDATE += ",J0010 =  '" & Convert.ToString(Refer("附表事業名", "中名称", "NENDO = '" & 年度 & "' And 区分 = 2 And CD = '" & 事業所整理番号SQL & "'", "")).Replace("'", "''") & "'"
                     ' J0013 keeps what remains of the total after the three component totals.
                     SQLUPDATE += ",J0013 =  " & 総報酬額 - 標準報酬月額の総額 - 標準賞与額の総額 - 分子の標準報酬額の総額
                     SQLUPDATE += ",J0017 =  " & 調整率
