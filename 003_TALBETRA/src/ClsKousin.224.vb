@@ -105,7 +105,7 @@ Partial Public Class ClsKousin
             End If
             ret = True
             ' ret is already True here, and the Finally block still disposes the reader.
-            Exit Function
+            Return ret
         Catch ex As Exception
             Throw New Exception("J0801F更1 " & ex.Message, ex)
         Finally
