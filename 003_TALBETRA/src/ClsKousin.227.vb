@@ -120,31 +120,31 @@ Partial Public Class ClsKousin
                     ' Stores the mapped division so the row records which reference division its
                     ' values came from.
                     sql = sql & " " & "DIVY7" & " =  " & wk_24年8月MODEL_区分
-                    sql = sql & "," & "J0001" & " =  '" & If(wk_24年8月MODEL_且つ上記区分が1か0か = 0, _
+                    sql = sql & "," & "J0001" & " =  '" & (If(wk_24年8月MODEL_且つ上記区分が1か0か = 0, _
                         Refer("JISY08F221", "J0001", _
                             "NENDO = '" & dr("tb1_NENDO") & "'" & " And " & "TCD" & " = " & dr("tb1_TCD") & " And " & "HCD" & " = " & dr("tb1_HCD") & " And " & "DIV" & " = " & wk_24年8月MODEL_区分, ""), _
                         Refer("JISY08F21F", "J0001", _
-                            "NENDO = '" & dr("tb1_NENDO") & "'" & " And " & "TCD" & " = " & dr("tb1_TCD") & " And " & "HCD" & " = " & dr("tb1_HCD") & " And " & "DIV" & " = " & wk_24年8月MODEL_区分, "")) & "'"
-                    sql = sql & "," & "J0002" & " =  '" & If(wk_24年8月MODEL_且つ上記区分が1か0か = 0, _
+                            "NENDO = '" & dr("tb1_NENDO") & "'" & " And " & "TCD" & " = " & dr("tb1_TCD") & " And " & "HCD" & " = " & dr("tb1_HCD") & " And " & "DIV" & " = " & wk_24年8月MODEL_区分, "")) & "").Replace("'", "''") & "'"
+                    sql = sql & "," & "J0002" & " =  '" & (If(wk_24年8月MODEL_且つ上記区分が1か0か = 0, _
                         Refer("JISY08F221", "J0002", _
                             "NENDO = '" & dr("tb1_NENDO") & "'" & " And " & "TCD" & " = " & dr("tb1_TCD") & " And " & "HCD" & " = " & dr("tb1_HCD") & " And " & "DIV" & " = " & wk_24年8月MODEL_区分, ""), _
                         Refer("JISY08F21F", "J0002", _
-                            "NENDO = '" & dr("tb1_NENDO") & "'" & " And " & "TCD" & " = " & dr("tb1_TCD") & " And " & "HCD" & " = " & dr("tb1_HCD") & " And " & "DIV" & " = " & wk_24年8月MODEL_区分, "")) & "'"
-                    sql = sql & "," & "J0003" & " =  '" & If(wk_24年8月MODEL_且つ上記区分が1か0か = 0, _
+                            "NENDO = '" & dr("tb1_NENDO") & "'" & " And " & "TCD" & " = " & dr("tb1_TCD") & " And " & "HCD" & " = " & dr("tb1_HCD") & " And " & "DIV" & " = " & wk_24年8月MODEL_区分, "")) & "").Replace("'", "''") & "'"
+                    sql = sql & "," & "J0003" & " =  '" & (If(wk_24年8月MODEL_且つ上記区分が1か0か = 0, _
                         Refer("JISY08F221", "J0003", _
                             "NENDO = '" & dr("tb1_NENDO") & "'" & " And " & "TCD" & " = " & dr("tb1_TCD") & " And " & "HCD" & " = " & dr("tb1_HCD") & " And " & "DIV" & " = " & wk_24年8月MODEL_区分, ""), _
                         Refer("JISY08F21F", "J0003", _
-                            "NENDO = '" & dr("tb1_NENDO") & "'" & " And " & "TCD" & " = " & dr("tb1_TCD") & " And " & "HCD" & " = " & dr("tb1_HCD") & " And " & "DIV" & " = " & wk_24年8月MODEL_区分, "")) & "'"
-                    sql = sql & "," & "J0004" & " =  '" & If(wk_24年8月MODEL_且つ上記区分が1か0か = 0, _
+                            "NENDO = '" & dr("tb1_NENDO") & "'" & " And " & "TCD" & " = " & dr("tb1_TCD") & " And " & "HCD" & " = " & dr("tb1_HCD") & " And " & "DIV" & " = " & wk_24年8月MODEL_区分, "")) & "").Replace("'", "''") & "'"
+                    sql = sql & "," & "J0004" & " =  '" & (If(wk_24年8月MODEL_且つ上記区分が1か0か = 0, _
                         Refer("JISY08F221", "J0004", _
                             "NENDO = '" & dr("tb1_NENDO") & "'" & " And " & "TCD" & " = " & dr("tb1_TCD") & " And " & "HCD" & " = " & dr("tb1_HCD") & " And " & "DIV" & " = " & wk_24年8月MODEL_区分, ""), _
                         Refer("JISY08F21F", "J0004", _
-                            "NENDO = '" & dr("tb1_NENDO") & "'" & " And " & "TCD" & " = " & dr("tb1_TCD") & " And " & "HCD" & " = " & dr("tb1_HCD") & " And " & "DIV" & " = " & wk_24年8月MODEL_区分, "")) & "'"
-                    sql = sql & "," & "J0010" & " =  '" & If(wk_24年8月MODEL_且つ上記区分が1か0か = 0, _
+                            "NENDO = '" & dr("tb1_NENDO") & "'" & " And " & "TCD" & " = " & dr("tb1_TCD") & " And " & "HCD" & " = " & dr("tb1_HCD") & " And " & "DIV" & " = " & wk_24年8月MODEL_区分, "")) & "").Replace("'", "''") & "'"
+                    sql = sql & "," & "J0010" & " =  '" & (If(wk_24年8月MODEL_且つ上記区分が1か0か = 0, _
                         Refer("JISY08F221", "J0010", _
                             "NENDO = '" & dr("tb1_NENDO") & "'" & " And " & "TCD" & " = " & dr("tb1_TCD") & " And " & "HCD" & " = " & dr("tb1_HCD") & " And " & "DIV" & " = " & wk_24年8月MODEL_区分, ""), _
                         Refer("JISY08F21F", "J0010", _
-                            "NENDO = '" & dr("tb1_NENDO") & "'" & " And " & "TCD" & " = " & dr("tb1_TCD") & " And " & "HCD" & " = " & dr("tb1_HCD") & " And " & "DIV" & " = " & wk_24年8月MODEL_区分, "")) & "'"
+                            "NENDO = '" & dr("tb1_NENDO") & "'" & " And " & "TCD" & " = " & dr("tb1_TCD") & " And " & "HCD" & " = " & dr("tb1_HCD") & " And " & "DIV" & " = " & wk_24年8月MODEL_区分, "")) & "").Replace("'", "''") & "'"
                     ' Recomputed from the values read for this row, for example 1000 − 100 − 200 −
                     ' 50 = 650.
                     sql = sql & "," & "J0013" & " =  " & wk_元旧所得 - wk_申請軽減 - wk_鉄所得 - wk_準所得
