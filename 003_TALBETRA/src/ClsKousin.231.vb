@@ -85,19 +85,19 @@ Partial Public Class ClsKousin
 
                     ' J0001–J0010 are copied as text from the JISY08F31 row with the same NENDO,
                     ' TCD, HCD and DIV; a missing row writes the "" default.
-                    SQL += " J0001 =  '" & Refer("JISY08F31", "J0001", "NENDO = '" & tb1_rd("tb1_NENDO") & "'" _
-                                           & " And " & "TCD" & " = " & tb1_rd("tb1_TCD") & " And " & "HCD" & " = " & tb1_rd("tb1_HCD") & " And " & "DIV" & " = " & tb1_rd("tb1_DIV"), "") & "'"
-                    SQL += ",J0002 =  '" & Refer("JISY08F31", "J0002", "NENDO = '" & tb1_rd("tb1_NENDO") & "'" _
-                                           & " And " & "TCD" & " = " & tb1_rd("tb1_TCD") & " And " & "HCD" & " = " & tb1_rd("tb1_HCD") & " And " & "DIV" & " = " & tb1_rd("tb1_DIV"), "") & "'"
+                    SQL += " J0001 =  '" & ("" & Refer("JISY08F31", "J0001", "NENDO = '" & tb1_rd("tb1_NENDO") & "'" _
+                                           & " And " & "TCD" & " = " & tb1_rd("tb1_TCD") & " And " & "HCD" & " = " & tb1_rd("tb1_HCD") & " And " & "DIV" & " = " & tb1_rd("tb1_DIV"), "")).Replace("'", "''") & "'"
+                    SQL += ",J0002 =  '" & ("" & Refer("JISY08F31", "J0002", "NENDO = '" & tb1_rd("tb1_NENDO") & "'" _
+                                           & " And " & "TCD" & " = " & tb1_rd("tb1_TCD") & " And " & "HCD" & " = " & tb1_rd("tb1_HCD") & " And " & "DIV" & " = " & tb1_rd("tb1_DIV"), "")).Replace("'", "''") & "'"
 
-                    SQL += ",J0003 =  '" & Refer("JISY08F31", "J0003", "NENDO = '" & tb1_rd("tb1_NENDO") & "'" _
-                                            & " And " & "TCD" & " = " & tb1_rd("tb1_TCD") & " And " & "HCD" & " = " & tb1_rd("tb1_HCD") & " And " & "DIV" & " = " & tb1_rd("tb1_DIV"), "") & "'"
+                    SQL += ",J0003 =  '" & ("" & Refer("JISY08F31", "J0003", "NENDO = '" & tb1_rd("tb1_NENDO") & "'" _
+                                            & " And " & "TCD" & " = " & tb1_rd("tb1_TCD") & " And " & "HCD" & " = " & tb1_rd("tb1_HCD") & " And " & "DIV" & " = " & tb1_rd("tb1_DIV"), "")).Replace("'", "''") & "'"
 
-                    SQL += ",J0004 =  '" & Refer("JISY08F31", "J0004", "NENDO = '" & tb1_rd("tb1_NENDO") & "'" _
-                                           & " And " & "TCD" & " = " & tb1_rd("tb1_TCD") & " And " & "HCD" & " = " & tb1_rd("tb1_HCD") & " And " & "DIV" & " = " & tb1_rd("tb1_DIV"), "") & "'"
+                    SQL += ",J0004 =  '" & ("" & Refer("JISY08F31", "J0004", "NENDO = '" & tb1_rd("tb1_NENDO") & "'" _
+                                           & " And " & "TCD" & " = " & tb1_rd("tb1_TCD") & " And " & "HCD" & " = " & tb1_rd("tb1_HCD") & " And " & "DIV" & " = " & tb1_rd("tb1_DIV"), "")).Replace("'", "''") & "'"
 
-                    SQL += ",J0010 =  '" & Refer("JISY08F31", "J0010", "NENDO = '" & tb1_rd("tb1_NENDO") & "'" _
-                                           & " And " & "TCD" & " = " & tb1_rd("tb1_TCD") & " And " & "HCD" & " = " & tb1_rd("tb1_HCD") & " And " & "DIV" & " = " & tb1_rd("tb1_DIV"), "") & "'"
+                    SQL += ",J0010 =  '" & ("" & Refer("JISY08F31", "J0010", "NENDO = '" & tb1_rd("tb1_NENDO") & "'" _
+                                           & " And " & "TCD" & " = " & tb1_rd("tb1_TCD") & " And " & "HCD" & " = " & tb1_rd("tb1_HCD") & " And " & "DIV" & " = " & tb1_rd("tb1_DIV"), "")).Replace("'", "''") & "'"
 
                     ' & binds looser than -, so the difference is computed first, e.g. 1000 - 200
                     ' - 100 - 50 = 650, from this row's own values.
