@@ -63,17 +63,17 @@ Partial Public Class ClsKousin
                     strSQL2 &= " ,J0041SORT"
                     strSQL2 &= ")"
                     strSQL2 &= " values("
-                    strSQL2 &= " '" & dr!tb1_NENDO & "'"
-                    strSQL2 &= "," & IIf(IsDBNull(dr!tb1_TUKI), "null", "'" & dr!tb1_TUKI & "'")
+                    strSQL2 &= " '" & dr!tb1_NENDO.ToString().Replace("'", "''") & "'"
+                    strSQL2 &= "," & IIf(IsDBNull(dr!tb1_TUKI), "null", "'" & dr!tb1_TUKI.ToString().Replace("'", "''") & "'")
                     strSQL2 &= "," & dr!tb1_TCD.ToString()
                     strSQL2 &= "," & dr!tb1_HCD.ToString()
-                    strSQL2 &= ",'" & dr!tb1_DIV & "'"
-                    strSQL2 &= ",'" & dr!tb1_CHKKEY & "'"
-                    strSQL2 &= ",'" & dr!tb1_J0001 & "'"
-                    strSQL2 &= ",'" & dr!tb1_J0002 & "'"
-                    strSQL2 &= ",'" & dr!tb1_J0003 & "'"
-                    strSQL2 &= ",'" & dr!tb1_J0004 & "'"
-                    strSQL2 &= ",'" & dr!tb1_J0010 & "'"
+                    strSQL2 &= ",'" & dr!tb1_DIV.ToString().Replace("'", "''") & "'"
+                    strSQL2 &= ",'" & dr!tb1_CHKKEY.ToString().Replace("'", "''") & "'"
+                    strSQL2 &= ",'" & dr!tb1_J0001.ToString().Replace("'", "''") & "'"
+                    strSQL2 &= ",'" & dr!tb1_J0002.ToString().Replace("'", "''") & "'"
+                    strSQL2 &= ",'" & dr!tb1_J0003.ToString().Replace("'", "''") & "'"
+                    strSQL2 &= ",'" & dr!tb1_J0004.ToString().Replace("'", "''") & "'"
+                    strSQL2 &= ",'" & dr!tb1_J0010.ToString().Replace("'", "''") & "'"
                     strSQL2 &= "," & Refer2("JISY08KF711", "J0011-J0014", "NENDO = '" & dr!tb1_NENDO & "' And TCD = " & dr!tb1_TCD & " And HCD = " & dr!tb1_HCD & " And DIV = " & dr!tb1_DIV & " And KBN = '7111'", "") + Refer2("JISY08KF711", "J0011-J0014", "NENDO = '" & dr!tb1_NENDO & "' And TCD = " & dr!tb1_TCD & " And HCD = " & dr!tb1_HCD & " And DIV = " & dr!tb1_DIV + 30 & " And KBN = '7111'", "") + 0
                     strSQL2 &= ",0"
                     strSQL2 &= ",'" & dr!tb1_J0017 + 0 & "'"
