@@ -85,8 +85,8 @@ Partial Public Class ClsKousin
                     wSQL = wSQL & ")"
                     wSQL = wSQL & " values("
 
-                    wSQL = wSQL & " '" & dtJISYO("tb1_NENDO") & "'"
-                    wSQL = wSQL & "," & IIf(IsDBNull(dtJISYO("tb1_TUKI")) = True, "null", "'" & dtJISYO("tb1_TUKI") & "'")
+                    wSQL = wSQL & " '" & dtJISYO("tb1_NENDO").ToString().Replace("'", "''") & "'"
+                    wSQL = wSQL & "," & IIf(IsDBNull(dtJISYO("tb1_TUKI")) = True, "null", "'" & dtJISYO("tb1_TUKI").ToString().Replace("'", "''") & "'")
                     wSQL = wSQL & "," & dtJISYO("tb1_TCD").ToString()
                     wSQL = wSQL & "," & dtJISYO("tb1_HCD").ToString()
                     ' Rows are written under the paired category, so DIV 5 is stored as 35.
@@ -94,13 +94,13 @@ Partial Public Class ClsKousin
                     ' The key is the first 15 characters of CHKKEY plus DIV + 30, for example
                     ' those 15 characters followed by "35". A CHKKEY shorter than 15 characters
                     ' throws here and stops the loop.
-                    wSQL = wSQL & "," & "'" & dtJISYO("tb1_CHKKEY").ToString().Substring(0, 15) & dtJISYO("tb1_DIV") + 30 & "'"
-                    wSQL = wSQL & "," & "'" & dtJISYO("tb1_J0001") & "'"
-                    wSQL = wSQL & "," & "'" & dtJISYO("tb1_J0002") & "'"
-                    wSQL = wSQL & "," & "'" & dtJISYO("tb1_J0003") & "'"
-                    wSQL = wSQL & "," & "'" & dtJISYO("tb1_J0004") & "'"
+                    wSQL = wSQL & "," & "'" & dtJISYO("tb1_CHKKEY").ToString().Substring(0, 15).Replace("'", "''") & dtJISYO("tb1_DIV") + 30 & "'"
+                    wSQL = wSQL & "," & "'" & dtJISYO("tb1_J0001").ToString().Replace("'", "''") & "'"
+                    wSQL = wSQL & "," & "'" & dtJISYO("tb1_J0002").ToString().Replace("'", "''") & "'"
+                    wSQL = wSQL & "," & "'" & dtJISYO("tb1_J0003").ToString().Replace("'", "''") & "'"
+                    wSQL = wSQL & "," & "'" & dtJISYO("tb1_J0004").ToString().Replace("'", "''") & "'"
                     ' J0010 is stored in J0040.
-                    wSQL = wSQL & "," & "'" & dtJISYO("tb1_J0010") & "'"
+                    wSQL = wSQL & "," & "'" & dtJISYO("tb1_J0010").ToString().Replace("'", "''") & "'"
 
                     ' J0041 adds the 7211Z total of this DIV to that of DIV + 30. J0341 and J0641
                     ' below do the same for 7212Z and 7213Z.
