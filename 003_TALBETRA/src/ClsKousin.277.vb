@@ -446,13 +446,13 @@ Partial Public Class ClsKousin
                     ' J300103, J304103 and so on.
                     Dim x34div As Integer = dr.Item("tb2_DIV")
 
-                    ' Text values go in quoted as read. The five text columns and the amount
-                    ' columns all share the same month suffix.
-                    str += (Chr(44) & "J3001" & x34div.ToString("d2") & "=" & "'" & dr.Item("tb2_J0001") & "'")
-                    str += (Chr(44) & "J3002" & x34div.ToString("d2") & "=" & "'" & dr.Item("tb2_J0002") & "'")
-                    str += (Chr(44) & "J3003" & x34div.ToString("d2") & "=" & "'" & dr.Item("tb2_J0003") & "'")
-                    str += (Chr(44) & "J3004" & x34div.ToString("d2") & "=" & "'" & dr.Item("tb2_J0004") & "'")
-                    str += (Chr(44) & "J3040" & x34div.ToString("d2") & "=" & "'" & dr.Item("tb2_J0040") & "'")
+                    ' Text values go in quoted, with any apostrophe doubled. The five text columns
+                    ' and the amount columns all share the same month suffix.
+                    str += (Chr(44) & "J3001" & x34div.ToString("d2") & "=" & "'" & Convert.ToString(dr.Item("tb2_J0001")).Replace("'", "''") & "'")
+                    str += (Chr(44) & "J3002" & x34div.ToString("d2") & "=" & "'" & Convert.ToString(dr.Item("tb2_J0002")).Replace("'", "''") & "'")
+                    str += (Chr(44) & "J3003" & x34div.ToString("d2") & "=" & "'" & Convert.ToString(dr.Item("tb2_J0003")).Replace("'", "''") & "'")
+                    str += (Chr(44) & "J3004" & x34div.ToString("d2") & "=" & "'" & Convert.ToString(dr.Item("tb2_J0004")).Replace("'", "''") & "'")
+                    str += (Chr(44) & "J3040" & x34div.ToString("d2") & "=" & "'" & Convert.ToString(dr.Item("tb2_J0040")).Replace("'", "''") & "'")
 
                     str += (Chr(44) & "J3041" & x34div.ToString("d2") & "=" + CStr(j3041))
                     str += (Chr(44) & "J3044" & x34div.ToString("d2") & "=" + CStr(j3044))
