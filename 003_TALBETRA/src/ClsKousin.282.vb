@@ -55,7 +55,7 @@ Partial Public Class ClsKousin
 
         ' Highest J0041 first, so DIV 1 goes to the largest J0041 of the run, and J0001 breaks
         ' ties.
-        SQLstr += " order by tb1.HCD,tb1.J0041 desc,tb1.J0001;"
+        SQLstr += " order by tb1.TCD,tb1.HCD,tb1.J0041 desc,tb1.J0001;"
 
         Try
 
