@@ -246,7 +246,10 @@ Partial Public Class ClsKousin
             ' The method name is prefixed and the original exception is kept as InnerException.
             Throw New Exception("J10公集2 " & ex.Message, ex)
         Finally
-            ' rs2 is released on both success and failure.
+            ' rs2 and rs3 are released on both success and failure.
+            If rs3 IsNot Nothing Then
+                rs3.Dispose()
+            End If
             If rs2 IsNot Nothing Then
                 rs2.Dispose()
             End If
