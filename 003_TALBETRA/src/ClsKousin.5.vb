@@ -6,6 +6,7 @@ Partial Public Class ClsKousin
     ''' </summary>
     Public Function JK41公集2() As Boolean
         Dim dr As Data.Odbc.OdbcDataReader = Nothing
+        Dim dr2 As Data.Odbc.OdbcDataReader = Nothing
         Dim ret As Boolean = False
         Dim SQL As String = ""
 
@@ -77,7 +78,7 @@ Partial Public Class ClsKousin
                     SQL += ",tb1.CDATE as tb1_CDATE"
                     SQL += " from JISK04公 as tb1"
                     SQL += " where PKSEQ = " & dr("tb1_PKSEQ") & ";"
-                    Dim dr2 As Data.Odbc.OdbcDataReader = db.ExecuteSql2(SQL)
+                    dr2 = db.ExecuteSql2(SQL)
                     dr2.Read()
                     ' A NULL in any of these source columns makes the conversion to Decimal throw.
                     ' The whole run then stops, possibly after some rows were already updated.
@@ -138,6 +139,7 @@ Partial Public Class ClsKousin
             ' as the inner exception.
             Throw New Exception("JK41公集2 " & ex.Message, ex)
         Finally
+            If dr2 IsNot Nothing Then dr2.Dispose()
             If dr IsNot Nothing Then dr.Dispose()
         End Try
         Return ret
@@ -227,6 +229,7 @@ Partial Public Class ClsKousin
         Catch ex As Exception
             Throw New Exception("JK41B公集2 " & ex.Message, ex)
         Finally
+            If dr2 IsNot Nothing Then dr2.Dispose()
             If dr IsNot Nothing Then dr.Dispose()
         End Try
         Return ret
