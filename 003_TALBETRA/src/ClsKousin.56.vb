@@ -172,6 +172,10 @@ Partial Public Class ClsKousin
                     ' the stored rate. For example, 1000 × 0.1235 gives 123.5 before it is rounded
                     ' to whole units.
                     sql += ",J4045" & wDiv.ToString("d2") & "=" & cm.Round(wJ0041 * wJ0044, 0, 1)
+                    sql += ",J4341" & wDiv.ToString("d2") & "=" & wJ0341
+                    sql += ",J4345" & wDiv.ToString("d2") & "=" & cm.Round(wJ0341 * wJ0044, 0, 1)
+                    sql += ",J4641" & wDiv.ToString("d2") & "=" & wJ0641
+                    sql += ",J4645" & wDiv.ToString("d2") & "=" & cm.Round(wJ0641 * wJ0044, 0, 1)
 
                     sql += " where PKSEQ = " & odbcDR("tb1_PKSEQ") & ";"
 
