@@ -396,7 +396,8 @@ Partial Public Class ClsKousin
                     strINSERT += ",CHKKEY =  '" & yDw("tb1_CHKKEY") & "'"
 
                     ' d2 pads the work row's DIV to two digits, so DIV 3 writes J200103, J200203,
-                    ' J200303, J200403, J204003, J204103, J204403 and J204503. If two work rows
+                    ' J200303, J200403, J204003, J204103, J204403, J204503, J234103, J234503,
+                    ' J264103 and J264503. If two work rows
                     ' share a DIV, the slot keeps whichever row is read last, as the query has no
                     ' ORDER BY.
                     Dim int_DIV As Integer = yDw("tb2_DIV")
@@ -411,6 +412,10 @@ Partial Public Class ClsKousin
                     ' so it agrees with the stored J2044; for example J0041 1200 and a rate of
                     ' 0.0525 give 63, which is then passed to cm.Round with 0 and 1.
                     strINSERT += ",J2045" & int_DIV.ToString("d2") & "=" & cm.Round(i_J0041 * i_J0044, 0, 1)
+                    strINSERT += ",J2341" & int_DIV.ToString("d2") & "=" & i_J0341
+                    strINSERT += ",J2345" & int_DIV.ToString("d2") & "=" & cm.Round(i_J0341 * i_J0044, 0, 1)
+                    strINSERT += ",J2641" & int_DIV.ToString("d2") & "=" & i_J0641
+                    strINSERT += ",J2645" & int_DIV.ToString("d2") & "=" & cm.Round(i_J0641 * i_J0044, 0, 1)
 
                     strINSERT += " where PKSEQ = " & yDw("tb1_PKSEQ") & ";"
 
