@@ -248,6 +248,9 @@ Partial Public Class ClsKousin
         Catch ex As Exception
             Throw New Exception("J01公集2 " + ex.Message, ex)
         Finally
+            If dr2 IsNot Nothing Then
+                dr2.Dispose()
+            End If
             If dr1 IsNot Nothing Then
                 dr1.Dispose()
             End If
@@ -262,7 +265,7 @@ Partial Public Class ClsKousin
         J0600B公集2 = False
 
         Dim dr1 As Odbc.OdbcDataReader = Nothing
-        Dim dr2 As Odbc.OdbcDataReader
+        Dim dr2 As Odbc.OdbcDataReader = Nothing
 
         Dim sql As String
 
@@ -340,6 +343,9 @@ Partial Public Class ClsKousin
         Catch ex As Exception
             Throw New Exception("J0600B公集2 " + ex.Message, ex)
         Finally
+            If dr2 IsNot Nothing Then
+                dr2.Dispose()
+            End If
             If dr1 IsNot Nothing Then
                 dr1.Dispose()
             End If
