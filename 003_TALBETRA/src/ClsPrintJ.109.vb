@@ -188,7 +188,7 @@ Partial Public Class ClsPrintJ
             End If
 
         Catch ex As Exception
-            Throw New Exception("J05公H印" & ex.Message, ex)
+            Throw New Exception("J05H公印" & ex.Message, ex)
         End Try
 
 
