@@ -178,9 +178,12 @@ Partial Public Class ClsPrintJ
         ' back. For example, with gﾈﾝｹﾞﾂ 2020/05/01, HCD 150 gives 2020/02/01 and HCD 300 gives
         ' 2020/03/01.
         gstuki = IIf((gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ >= 1 And gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ <= 299) Or gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = 0 Or gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = 999, DateAdd("m", -3, gﾈﾝｹﾞﾂ), DateAdd("m", -2, gﾈﾝｹﾞﾂ))
+        Dim gstuki3 As Date = DateAdd("m", -3, gﾈﾝｹﾞﾂ)
+        Dim gstuki2 As Date = DateAdd("m", -2, gﾈﾝｹﾞﾂ)
+        Dim gstukiJoken As String = " case when (tb1.HCD >= 1 and tb1.HCD <= 299) or tb1.HCD = 0 or tb1.HCD = 999 then "
         ' The payment month is passed as a text literal in the default Date-to-String form, so the
         ' report receives stuki as text.
-        Sqlstr &= ",'" & gstuki & "' as stuki"
+        Sqlstr &= "," & gstukiJoken & "'" & gstuki3 & "' else '" & gstuki2 & "' end as stuki"
 
         Sqlstr &= " from JISY0812A as tb1"
         Sqlstr &= " left join 保険者マスタ as hm1 on hm1.TCD = tb1.TCD and  hm1.HCD = tb1.HCD"
@@ -195,7 +198,7 @@ Partial Public Class ClsPrintJ
         '年月日（元号）
         Sqlstr &= " left join GENGO as gm2 on gm2.SDATE <= '" & gﾈﾝｹﾞﾂ.ToString("yyyyMMdd") & "' AND gm2.EDATE >= '" & gﾈﾝｹﾞﾂ.ToString("yyyyMMdd") & "'"
 
-        Sqlstr &= " left join GENGO as gm3 on gm3.SDATE <= '" & gstuki.ToString("yyyyMMdd") & "' AND gm3.EDATE >= '" & gstuki.ToString("yyyyMMdd") & "'"
+        Sqlstr &= " left join GENGO as gm3 on gm3.SDATE <=" & gstukiJoken & "'" & gstuki3.ToString("yyyyMMdd") & "' else '" & gstuki2.ToString("yyyyMMdd") & "' end AND gm3.EDATE >=" & gstukiJoken & "'" & gstuki3.ToString("yyyyMMdd") & "' else '" & gstuki2.ToString("yyyyMMdd") & "' end"
 
         ' Here gﾈﾝﾄﾞ uses the default Date-to-String form, not yyyyMMdd, so NENDO must match that
         ' text.
