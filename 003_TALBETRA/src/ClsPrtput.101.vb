@@ -171,33 +171,33 @@ Partial Public Class ClsPrtput
                 Do Until dbReader.Read = False
                     Dim OKRECEIVEUPDATE As String = "UPDATE JISYFINP3 SET "
 
-                    OKRECEIVEUPDATE += " NENDO =  " & "'" + dbReader("tb1_NENDO") + "'"
+                    OKRECEIVEUPDATE += " NENDO =  " & "'" + dbReader("tb1_NENDO").ToString.Replace("'", "''") + "'"
                     If dbReader("tb2_DIV") = 19 Then
-                        OKRECEIVEUPDATE += ",J301001 =  " & "'" + dbReader("tb2_J0010") + "'"
+                        OKRECEIVEUPDATE += ",J301001 =  " & "'" + dbReader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If dbReader("tb2_DIV") = 20 Then
-                        OKRECEIVEUPDATE += ",J301002 =  " & "'" + dbReader("tb2_J0010") + "'"
+                        OKRECEIVEUPDATE += ",J301002 =  " & "'" + dbReader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If dbReader("tb2_DIV") = 21 Then
-                        OKRECEIVEUPDATE += ",J301003 =  " & "'" + dbReader("tb2_J0010") + "'"
+                        OKRECEIVEUPDATE += ",J301003 =  " & "'" + dbReader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If dbReader("tb2_DIV") = 22 Then
-                        OKRECEIVEUPDATE += ",J301004 =  " & "'" + dbReader("tb2_J0010") + "'"
+                        OKRECEIVEUPDATE += ",J301004 =  " & "'" + dbReader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If dbReader("tb2_DIV") = 23 Then
-                        OKRECEIVEUPDATE += ",J301005 =  " & "'" + dbReader("tb2_J0010") + "'"
+                        OKRECEIVEUPDATE += ",J301005 =  " & "'" + dbReader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If dbReader("tb2_DIV") = 24 Then
-                        OKRECEIVEUPDATE += ",J301006 =  " & "'" + dbReader("tb2_J0010") + "'"
+                        OKRECEIVEUPDATE += ",J301006 =  " & "'" + dbReader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If dbReader("tb2_DIV") = 25 Then
-                        OKRECEIVEUPDATE += ",J301007 =  " & "'" + dbReader("tb2_J0010") + "'"
+                        OKRECEIVEUPDATE += ",J301007 =  " & "'" + dbReader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If dbReader("tb2_DIV") = 26 Then
-                        OKRECEIVEUPDATE += ",J301008 =  " & "'" + dbReader("tb2_J0010") + "'"
+                        OKRECEIVEUPDATE += ",J301008 =  " & "'" + dbReader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If dbReader("tb2_DIV") = 27 Then
-                        OKRECEIVEUPDATE += ",J301009 =  " & "'" + dbReader("tb2_J0010") + "'"
+                        OKRECEIVEUPDATE += ",J301009 =  " & "'" + dbReader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If dbReader("tb2_DIV") = 19 Then
                         OKRECEIVEUPDATE += ",J301101 =  " & dbReader("tb2_J0011").ToString
@@ -416,7 +416,7 @@ Partial Public Class ClsPrtput
                         OKRECEIVEUPDATE += ",J301909 =  " & dbReader("tb2_J0019").ToString
                     End If
 
-                    OKRECEIVEUPDATE += " where NENDO = '" & dbReader("tb1_NENDO") & "'" & _
+                    OKRECEIVEUPDATE += " where NENDO = '" & dbReader("tb1_NENDO").ToString.Replace("'", "''") & "'" & _
                                        " and TCD = " & dbReader("tb1_TCD") & _
                                        " and HCD = " & dbReader("tb1_HCD") & ";"
                     db.ExecuteSql(OKRECEIVEUPDATE, -1)
