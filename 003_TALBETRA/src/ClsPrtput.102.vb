@@ -497,10 +497,13 @@ Partial Public Class ClsPrtput
 
     ''' <summary>
     ''' Turns a reader value into SQL literal text. A String is wrapped in single quotes with
-    ''' embedded quotes doubled, so a'b becomes 'a''b'. Any other value is written with its
-    ''' ToString, unquoted; an integer 1200 becomes 1200.
+    ''' embedded quotes doubled, so a'b becomes 'a''b'. A database null becomes NULL. Any other
+    ''' value is written with its ToString, unquoted; an integer 1200 becomes 1200.
     ''' </summary>
     Private Shared Function ToSqlLiteral(ByVal value As Object) As String
+        If TypeOf value Is DBNull Then
+            Return "NULL"
+        End If
         If TypeOf value Is String Then
             Return "'" & CStr(value).Replace("'", "''") & "'"
         End If
