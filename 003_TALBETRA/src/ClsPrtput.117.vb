@@ -191,33 +191,33 @@ Partial Public Class ClsPrtput
                 Do While RS.Read
                     Dim sqlsetupdateSQL As String
                     sqlsetupdateSQL = "UPDATE JISYFINP2 SET "
-                    sqlsetupdateSQL = sqlsetupdateSQL & " NENDO =  " & "'" + RS("tb1_NENDO") + "'"
+                    sqlsetupdateSQL = sqlsetupdateSQL & " NENDO =  " & "'" + RS("tb1_NENDO").ToString().Replace("'", "''") + "'"
                     If RS("tb2_DIV") = 10 Then
-                        sqlsetupdateSQL = sqlsetupdateSQL & ",J201001 =  " & "'" + RS("tb2_J0010") + "'"
+                        sqlsetupdateSQL = sqlsetupdateSQL & ",J201001 =  " & "'" + RS("tb2_J0010").ToString().Replace("'", "''") + "'"
                     End If
                     If RS("tb2_DIV") = 11 Then
-                        sqlsetupdateSQL = sqlsetupdateSQL & ",J201002 =  " & "'" + RS("tb2_J0010") + "'"
+                        sqlsetupdateSQL = sqlsetupdateSQL & ",J201002 =  " & "'" + RS("tb2_J0010").ToString().Replace("'", "''") + "'"
                     End If
                     If RS("tb2_DIV") = 12 Then
-                        sqlsetupdateSQL = sqlsetupdateSQL & ",J201003 =  " & "'" + RS("tb2_J0010") + "'"
+                        sqlsetupdateSQL = sqlsetupdateSQL & ",J201003 =  " & "'" + RS("tb2_J0010").ToString().Replace("'", "''") + "'"
                     End If
                     If RS("tb2_DIV") = 13 Then
-                        sqlsetupdateSQL = sqlsetupdateSQL & ",J201004 =  " & "'" + RS("tb2_J0010") + "'"
+                        sqlsetupdateSQL = sqlsetupdateSQL & ",J201004 =  " & "'" + RS("tb2_J0010").ToString().Replace("'", "''") + "'"
                     End If
                     If RS("tb2_DIV") = 14 Then
-                        sqlsetupdateSQL = sqlsetupdateSQL & ",J201005 =  " & "'" + RS("tb2_J0010") + "'"
+                        sqlsetupdateSQL = sqlsetupdateSQL & ",J201005 =  " & "'" + RS("tb2_J0010").ToString().Replace("'", "''") + "'"
                     End If
                     If RS("tb2_DIV") = 15 Then
-                        sqlsetupdateSQL = sqlsetupdateSQL & ",J201006 =  " & "'" + RS("tb2_J0010") + "'"
+                        sqlsetupdateSQL = sqlsetupdateSQL & ",J201006 =  " & "'" + RS("tb2_J0010").ToString().Replace("'", "''") + "'"
                     End If
                     If RS("tb2_DIV") = 16 Then
-                        sqlsetupdateSQL = sqlsetupdateSQL & ",J201007 =  " & "'" + RS("tb2_J0010") + "'"
+                        sqlsetupdateSQL = sqlsetupdateSQL & ",J201007 =  " & "'" + RS("tb2_J0010").ToString().Replace("'", "''") + "'"
                     End If
                     If RS("tb2_DIV") = 17 Then
-                        sqlsetupdateSQL = sqlsetupdateSQL & ",J201008 =  " & "'" + RS("tb2_J0010") + "'"
+                        sqlsetupdateSQL = sqlsetupdateSQL & ",J201008 =  " & "'" + RS("tb2_J0010").ToString().Replace("'", "''") + "'"
                     End If
                     If RS("tb2_DIV") = 18 Then
-                        sqlsetupdateSQL = sqlsetupdateSQL & ",J201009 =  " & "'" + RS("tb2_J0010") + "'"
+                        sqlsetupdateSQL = sqlsetupdateSQL & ",J201009 =  " & "'" + RS("tb2_J0010").ToString().Replace("'", "''") + "'"
                     End If
                     If RS("tb2_DIV") = 10 Then
                         sqlsetupdateSQL = sqlsetupdateSQL & ",J201101 =  " & RS("tb2_J0011").ToString
@@ -462,7 +462,7 @@ Partial Public Class ClsPrtput
                     If RS("tb2_DIV") = 18 Then
                         sqlsetupdateSQL = sqlsetupdateSQL & ",J201909 =  " & RS("tb2_J0019").ToString
                     End If
-                    sqlsetupdateSQL = sqlsetupdateSQL & " where NENDO = " & "'" & RS("tb1_NENDO") & "'"
+                    sqlsetupdateSQL = sqlsetupdateSQL & " where NENDO = " & "'" & RS("tb1_NENDO").ToString().Replace("'", "''") & "'"
                     sqlsetupdateSQL = sqlsetupdateSQL & " and TCD = " & RS("tb1_TCD")
                     sqlsetupdateSQL = sqlsetupdateSQL & " and HCD = " & RS("tb1_HCD") & ";"
 
