@@ -1,5 +1,6 @@
 Imports System.Data.Odbc
 Imports System.Web.UI.WebControls
+Imports System.Text.RegularExpressions
 
 Partial Public Class ClsPrtput
 
@@ -211,7 +212,9 @@ Partial Public Class ClsPrtput
                     If dr("tb2_DIV") = 39 Then sql += ",J301009 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     ' From here on, values are appended unquoted, so SQL reads them as numbers and
                     ' their text form must be a valid literal. No J0016 group is read and no
-                    ' J3016nn column is written.
+                    ' J3016nn column is written. A null value leaves an assignment without a value,
+                    ' which is completed with NULL once this block is built.
+                    Dim intNumStart As Integer = sql.Length
                     If dr("tb2_DIV") = 31 Then sql += ",J301101 =  " + dr("tb2_J0011").ToString
                     If dr("tb2_DIV") = 32 Then sql += ",J301102 =  " + dr("tb2_J0011").ToString
                     If dr("tb2_DIV") = 33 Then sql += ",J301103 =  " + dr("tb2_J0011").ToString
@@ -284,6 +287,7 @@ Partial Public Class ClsPrtput
                     If dr("tb2_DIV") = 37 Then sql += ",J301907 =  " + dr("tb2_J0019").ToString
                     If dr("tb2_DIV") = 38 Then sql += ",J301908 =  " + dr("tb2_J0019").ToString
                     If dr("tb2_DIV") = 39 Then sql += ",J301909 =  " + dr("tb2_J0019").ToString
+                    sql = sql.Substring(0, intNumStart) & Regex.Replace(sql.Substring(intNumStart), "=  (?=,|$)", "=  NULL")
 
                     ' The key values come from the tb1 side of the joined row. TCD and HCD are
                     ' appended bare, like TCD in the select.
