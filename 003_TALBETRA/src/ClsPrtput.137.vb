@@ -192,33 +192,33 @@ Partial Public Class ClsPrtput
             If dr.HasRows Then
                 While dr.Read
                     Dim strSql2 As String = "UPDATE JISYFINP1 SET "
-                    strSql2 += " NENDO =  " & "'" + dr("tb1_NENDO") + "'"
+                    strSql2 += " NENDO =  " & "'" + Replace(CStr(dr("tb1_NENDO")), "'", "''") + "'"
                     If dr("tb2_DIV") = 1 Then
-                        strSql2 += ",J101001 =  " & "'" + dr("tb2_J0010") + "'"
+                        strSql2 += ",J101001 =  " & "'" + Replace(dr("tb2_J0010").ToString, "'", "''") + "'"
                     End If
                     If dr("tb2_DIV") = 2 Then
-                        strSql2 += ",J101002 =  " & "'" + dr("tb2_J0010") + "'"
+                        strSql2 += ",J101002 =  " & "'" + Replace(dr("tb2_J0010").ToString, "'", "''") + "'"
                     End If
                     If dr("tb2_DIV") = 3 Then
-                        strSql2 += ",J101003 =  " & "'" + dr("tb2_J0010") + "'"
+                        strSql2 += ",J101003 =  " & "'" + Replace(dr("tb2_J0010").ToString, "'", "''") + "'"
                     End If
                     If dr("tb2_DIV") = 4 Then
-                        strSql2 += ",J101004 =  " & "'" + dr("tb2_J0010") + "'"
+                        strSql2 += ",J101004 =  " & "'" + Replace(dr("tb2_J0010").ToString, "'", "''") + "'"
                     End If
                     If dr("tb2_DIV") = 5 Then
-                        strSql2 += ",J101005 =  " & "'" + dr("tb2_J0010") + "'"
+                        strSql2 += ",J101005 =  " & "'" + Replace(dr("tb2_J0010").ToString, "'", "''") + "'"
                     End If
                     If dr("tb2_DIV") = 6 Then
-                        strSql2 += ",J101006 =  " & "'" + dr("tb2_J0010") + "'"
+                        strSql2 += ",J101006 =  " & "'" + Replace(dr("tb2_J0010").ToString, "'", "''") + "'"
                     End If
                     If dr("tb2_DIV") = 7 Then
-                        strSql2 += ",J101007 =  " & "'" + dr("tb2_J0010") + "'"
+                        strSql2 += ",J101007 =  " & "'" + Replace(dr("tb2_J0010").ToString, "'", "''") + "'"
                     End If
                     If dr("tb2_DIV") = 8 Then
-                        strSql2 += ",J101008 =  " & "'" + dr("tb2_J0010") + "'"
+                        strSql2 += ",J101008 =  " & "'" + Replace(dr("tb2_J0010").ToString, "'", "''") + "'"
                     End If
                     If dr("tb2_DIV") = 9 Then
-                        strSql2 += ",J101009 =  " & "'" + dr("tb2_J0010") + "'"
+                        strSql2 += ",J101009 =  " & "'" + Replace(dr("tb2_J0010").ToString, "'", "''") + "'"
                     End If
                     If dr("tb2_DIV") = 1 Then
                         strSql2 += ",J101101 =  " & dr("tb2_J0011").ToString()
