@@ -204,27 +204,27 @@ Partial Public Class ClsPrtput
                     ' example, DIV 22 gives suffix 04, so J0013 goes to J301304. Only one of each
                     ' seven Ifs matches.
                     If reader.Item("tb2_DIV") = 19 Then '19番目
-                        ' J0010 is wrapped in quotes and written as text. It is joined with +, so
-                        ' the field must come back as a string for this to build.
-                        sqlstr2 += ",J301001 =  " & "'" + reader.Item("tb2_J0010") + "'"
+                        ' J0010 is wrapped in quotes and written as text. Its text form is used,
+                        ' with each apostrophe doubled so the value stays inside the quotes.
+                        sqlstr2 += ",J301001 =  " & "'" + reader.Item("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If reader.Item("tb2_DIV") = 20 Then '20番目
-                        sqlstr2 += ",J301002 =  " & "'" + reader.Item("tb2_J0010") + "'"
+                        sqlstr2 += ",J301002 =  " & "'" + reader.Item("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If reader.Item("tb2_DIV") = 21 Then '21番目
-                        sqlstr2 += ",J301003 =  " & "'" + reader.Item("tb2_J0010") + "'"
+                        sqlstr2 += ",J301003 =  " & "'" + reader.Item("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If reader.Item("tb2_DIV") = 22 Then '22番目
-                        sqlstr2 += ",J301004 =  " & "'" + reader.Item("tb2_J0010") + "'"
+                        sqlstr2 += ",J301004 =  " & "'" + reader.Item("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If reader.Item("tb2_DIV") = 23 Then '23番目
-                        sqlstr2 += ",J301005 =  " & "'" + reader.Item("tb2_J0010") + "'"
+                        sqlstr2 += ",J301005 =  " & "'" + reader.Item("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If reader.Item("tb2_DIV") = 24 Then '24番目
-                        sqlstr2 += ",J301006 =  " & "'" + reader.Item("tb2_J0010") + "'"
+                        sqlstr2 += ",J301006 =  " & "'" + reader.Item("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If reader.Item("tb2_DIV") = 25 Then '25番目
-                        sqlstr2 += ",J301007 =  " & "'" + reader.Item("tb2_J0010") + "'"
+                        sqlstr2 += ",J301007 =  " & "'" + reader.Item("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     ' J0011 and the figures after it go in unquoted, so their text form must be a
                     ' valid SQL number.
