@@ -310,6 +310,7 @@ Public Class GF0印61
 
     Private Sub JMsgBox(pMsg1 As String, pMsg2 As String)
         '文字列中に存在する改行コードを削除
+        pMsg2 = pMsg2.Replace("\", "\\")
         pMsg2 = pMsg2.Replace(vbCr, "")
         pMsg2 = pMsg2.Replace(vbLf, "")
         ' The message is placed inside a single-quoted JavaScript string, so an apostrophe in it

@@ -1762,7 +1762,7 @@ Public Class GMENU11
         ScriptManager.RegisterStartupScript(Me, Me.[GetType](), "", "window.open('" & pName & "','" & pTitle & "','scrollbars=yes,left=0,top=0,resizable=yes,width=900,height=750');", True)
     End Sub
     Private Sub JMsgBox(ByVal pMsg1 As String, ByVal pMsg2 As String)
-        pMsg2 = pMsg2.Replace(vbCr, "").Replace(vbLf, "").Replace("'", "").Replace("""", "")
+        pMsg2 = pMsg2.Replace("\", "\\").Replace(vbCr, "").Replace(vbLf, "").Replace("'", "").Replace("""", "")
         ScriptManager.RegisterStartupScript(Me, Me.[GetType](), pMsg1, "alert('" & pMsg1 & "\n" & pMsg2 & "');", True)
     End Sub
 
