@@ -30,6 +30,7 @@ Partial Public Class GFDMENU1
         Dim W_TFLG1 As Boolean = False
         Dim W_EFLG As Boolean = False
         Dim w_TRAN As Boolean = False
+        Dim sw As StreamWriter = Nothing
 
 
         県読込処理 = False
@@ -40,7 +41,6 @@ Partial Public Class GFDMENU1
             Dim wx_path As String
             Dim w_path As String
             Dim w_file As String
-            Dim sw As StreamWriter
 
             Dim fileEncoding As System.Text.Encoding
 
@@ -273,6 +273,9 @@ L_0130:
             MSG_KBN.Value = "1"
 
         Finally
+            If sw IsNot Nothing Then
+                sw.Close()
+            End If
             If w_TRAN = True Then
                 MyDb.db.Disconnect()
             End If
