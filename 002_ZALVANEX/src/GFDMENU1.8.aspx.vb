@@ -76,6 +76,7 @@ Partial Public Class GFDMENU1
         Dim E_Date As String = ""
         Dim WK_CSV As String = ""
         Dim pCNT As Long = 0
+        Dim writer As StreamWriter = Nothing
         ' The prefecture and insurer are the session's, not the posted hidden fields.
         Dim WK_TCD As Integer = CType(Session("Param"), ClsCommon.Param_Struct).gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
         Dim WK_HCD As Integer = CType(Session("Param"), ClsCommon.Param_Struct).gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -112,7 +113,7 @@ Partial Public Class GFDMENU1
 
             ' Code page 932 is Shift_JIS. TEISEI_IN reads with the same code page, so both must
             ' change together.
-            Dim writer As New StreamWriter(pPath & "/" & fname, False, System.Text.Encoding.GetEncoding(932))   '出力ファイル作成
+            writer = New StreamWriter(pPath & "/" & fname, False, System.Text.Encoding.GetEncoding(932))   '出力ファイル作成
 
             'データ取得
             S_SQL = ""
@@ -182,6 +183,7 @@ Partial Public Class GFDMENU1
             Throw New Exception("訂正報作成 " & ex.Message, ex)
 
         Finally
+            If writer IsNot Nothing Then writer.Close()
         End Try
     End Function
 
@@ -323,7 +325,7 @@ Partial Public Class GFDMENU1
             wSQL = wSQL & ";"
             DR = db.ExecuteSql2(wSQL, -1)
 
-            If DR.HasRows Then
+            If DR.HasRows AndAlso DR.Read() Then
                 If IsDBNull(DR("ZALVANEX_YM")) = False Then
                     pDATE1 = DR("ZALVANEX_YM") & "/01"
                 Else
