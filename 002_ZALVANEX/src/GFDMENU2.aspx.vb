@@ -487,7 +487,10 @@ Public Class GFDMENU2
                 res.SuppressContent = True
 
             Catch ex As Exception
-
+                Response.ClearHeaders()
+                Response.ContentEncoding = Encoding.UTF8
+                MSG_STR.Value = "ERR:" & ex.Message
+                MSG_KBN.Value = "1"
             End Try
         End If
 
@@ -1350,6 +1353,7 @@ Public Class GFDMENU2
                 ZOutputFileName = tc & "-" & Date.Parse(tukiStr).ToString("yyyyMM") & "-1"
                 IO.File.Copy((workPath & OutputFileName), (workPath & "/" & ZOutputFileName), True)
                 IO.File.Delete(workPath & OutputFileName)
+                OutputFileName = "/" & ZOutputFileName
 
 
                 If ﾈｯﾄﾜｰｸ対応.Checked = True Then
