@@ -1252,7 +1252,7 @@ Public Class GMENU11
             終了月.Text = gﾈﾝｹﾞﾂ.ToString("yyyy/MM")
 
         End If
-        If 開始月.Text > 終了月.Text Then
+        If DateTime.Parse(開始月.Text + "/01") > DateTime.Parse(終了月.Text + "/01") Then
             終了月.Text = 開始月.Text
         End If
 
