@@ -846,7 +846,7 @@ Public Class GMENU31
         Finally
             If wfl = True Then
                 odbc.Disconnect()
-                dbDR.Dispose()
+                If dbDR IsNot Nothing Then dbDR.Dispose()
             End If
             odbc.Dispose()
         End Try
