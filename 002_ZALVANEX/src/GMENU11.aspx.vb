@@ -775,7 +775,7 @@ Public Class GMENU11
         Finally
             If ReadF = True Then
                 oCn.Disconnect()
-                oDR.Dispose()
+                If oDR IsNot Nothing Then oDR.Dispose()
             End If
             oCn.Dispose()
         End Try
@@ -828,7 +828,7 @@ Public Class GMENU11
         Finally
             If ReadF = True Then
                 oCn.Disconnect()
-                oDR.Dispose()
+                If oDR IsNot Nothing Then oDR.Dispose()
             End If
             oCn.Dispose()
         End Try
