@@ -1816,7 +1816,7 @@ Public Class GMENU11
             Sql &= "SELECT 日付 FROM log情報"
             Sql &= " WHERE 業務     = '事業月報'"
             Sql &= "   AND TUKI     = '" & gﾈﾝｹﾞﾂ & "'"
-            Sql &= "   AND 動作内容 = '県への報告（成功）'"
+            Sql &= "   AND 動作内容 = '都道府県への報告（成功）'"
             Sql &= " ORDER BY 日付 DESC"
 
             dr = oCn.ExecuteSql2(Sql, -1)
