@@ -1370,7 +1370,7 @@ Public Class GMENU31
         If IsDate(終了月.Text + "/01") = False Then
             終了月.Text = gﾈﾝｹﾞﾂ.ToString("yyyy/MM")
         End If
-        If 開始月.Text > 終了月.Text Then
+        If Date.Parse(開始月.Text + "/01") > Date.Parse(終了月.Text + "/01") Then
             終了月.Text = 開始月.Text
         End If
         pm.gﾈﾝｹﾞﾂS = Date.Parse(開始月.Text + "/01")
