@@ -306,4 +306,13 @@ Public Class ZalvanexMenuJobTests
         Exec("DELETE FROM CSV_TBLNM WHERE TITLE = 'TCD30別名'")
     End Sub
 
+    ''' <summary>一括印刷の期間：開始月を０なしで「2024/5」と入れても、後の終了月 2024/10 は開始月に戻されない</summary>
+    <Fact>
+    Public Sub 一括印刷_０なしの開始月でも終了月はそのまま()
+        Dim w As WebForm = Open("GMENU11", 181)
+        処理(w, "処理3")
+        w.Post("一括処理", V("開始月", "2024/5", "終了月", "2024/10"))
+        Assert.Equal("2024/10", w.Value("終了月"))
+    End Sub
+
 End Class
