@@ -1070,7 +1070,7 @@ Partial Public Class HT01画8
         pMsg2 = pMsg2.Replace(vbCr, "").Replace(vbLf, "").Replace("'", "").Replace("""", "")
         ' The key "Mess1" is fixed, and a script block registered again under the same type and
         ' key is ignored. So only the first JMsgBox in a request appears. If Data_Update fails,
-        ' its error alert is shown and the later success message is dropped.
+        ' its error alert is shown and no success message follows.
         ClientScript.RegisterClientScriptBlock(Me.GetType, "Mess1", "<script type='text/javascript'>alert('" & pMsg1 & "\n" & pMsg2 & "'); </script>")
     End Sub
 
