@@ -94,8 +94,8 @@ Public Class GMENU21
                     gdiv = CType(items(5), Integer)
                     gken = items(6)
                     ggap = items(7)
-                    gopt1 = items(9)
-                    gopt3 = items(12)
+                    gopt1 = If(items.Length > 9, items(9), "")
+                    gopt3 = If(items.Length > 12, items(12), "")
                 End If
                 'cookieのクリア
                 Response.Cookies("klparam").Value = Nothing
@@ -673,7 +673,9 @@ Public Class GMENU21
         Finally
             If dbconf = True Then
                 OdbcDb.Disconnect()
-                dbDataReader.Dispose()
+                If dbDataReader IsNot Nothing Then
+                    dbDataReader.Dispose()
+                End If
             End If
             OdbcDb.Dispose()
         End Try
