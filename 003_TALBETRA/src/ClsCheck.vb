@@ -287,6 +287,8 @@ Partial Public Class ClsCheck
 
         Catch ex As Exception
             Throw New Exception("Refer", ex)
+        Finally
+            If myReader IsNot Nothing Then myReader.Dispose()
         End Try
     End Function
 
@@ -316,13 +318,15 @@ Partial Public Class ClsCheck
 
             If myReader.HasRows Then
                 myReader.Read()
-                Refer2 = myReader.Item(0)
+                If Not myReader.IsDBNull(0) Then Refer2 = myReader.Item(0)
             End If
 
             myReader.Dispose()
 
         Catch ex As Exception
             Throw New Exception("Refer2 " & ex.Message, ex)
+        Finally
+            If myReader IsNot Nothing Then myReader.Dispose()
         End Try
 
     End Function
@@ -493,10 +497,10 @@ Partial Public Class ClsCheck
 
         Dim wk_v As Double
 
-        Dim dig As Double
+        Dim dig As Decimal
 
 
-        dig = (10 ^ pDigits)
+        dig = CDec(10 ^ pDigits)
 
 
         Select Case pRound
@@ -659,9 +663,11 @@ Partial Public Class ClsCheck
                 End If
             Next
             CT = Split(FDWFLD(wziCount, 1), ",")
+            For wCNT = 0 To CT.Length - 1
+                CT(wCNT) = CT(wCNT).Replace("""", "")
+            Next
 
             For i = 0 To wkb2.GetLength(0) - 1
-                CT(wCNT) = CT(wCNT).Replace("""", "")
                 If wkb2(i, 0) = "" Then
                     Exit For
                 Else
