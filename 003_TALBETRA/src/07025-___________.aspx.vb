@@ -41,7 +41,7 @@ Partial Public Class J07025画
             ' The pattern has no decimal places, so a fraction is rounded away: 1234.6 becomes
             ' "1,235". Large values are grouped, not cut off: 1234567 becomes "1,234,567", and 0
             ' becomes "0" because the last placeholder is a 0. Under a culture whose group
-            ' separator is a comma, the grouped result passes Decimal.TryParse and Decimal.Parse again,
+            ' separator is a comma, the grouped result passes Decimal.TryParse and CDec again,
             ' so running the check twice leaves a valid field unchanged.
             J0011.Text = String.Format("{0:###,###,###,##0}", CDec(J0011.Text))
         End If
