@@ -83,4 +83,30 @@ Public Class FormsARuleTests
         Assert.Equal("○", mark("EJ01208"))
     End Sub
 
+    ''' <summary>JNB0CHK：EJ0B010 は J0011 を統計（JISNC11）の J1012 + J1032 と比べる。J1012 が NULL でも J1032 の値と比べて ○（県 63）</summary>
+    <Fact>
+    Public Sub 実績年報Bのﾁｪｯｸ_統計の片方がNULLでも残りと比べる()
+        Dim del = Sub()
+                      TestDb.Exec("DELETE FROM JISNB WHERE TCD = 63")
+                      TestDb.Exec("DELETE FROM JISNC11 WHERE TCD = 63")
+                  End Sub
+        del()
+        TestDb.Exec("INSERT INTO JISNB (NENDO, TCD, HCD, DIV, J0011) VALUES ('2023/01/01', 63, 301, 0, 5)")
+        TestDb.Exec("INSERT INTO JISNC11 (NENDO, TCD, HCD, DIV, J1012, J1032) VALUES ('2023/01/01', 63, 301, 0, NULL, 5)")
+        Dim chk As New TALBETRA.ClsCheck
+        chk.Open()
+        Try
+            chk.gﾈﾝﾄﾞ = 年度
+            chk.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = 63
+            chk.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = 301
+            chk.OUTCNT = -1
+            chk.JNB0CHK(0)
+        Finally
+            chk.Close()
+            del()
+        End Try
+        Assert.Equal("EJ0B010", chk.HJERRW(15, 0))
+        Assert.Equal("○", chk.HJERRW(255, 0))
+    End Sub
+
 End Class
