@@ -140,6 +140,7 @@ Partial Public Class ClsKousin
                     SQL = SQL & " where " & ("PKSEQ = ") & rs1("tb1_PKSEQ") & ";"
 
                     Dim rs As Odbc.OdbcDataReader = db.ExecuteSql2(SQL)
+                    Try
 
                     ' The result of Read is not checked. The PKSEQ comes from the outer query on
                     ' the same table.
@@ -158,7 +159,9 @@ Partial Public Class ClsKousin
                     ' from.
                     SQL = SQL & " where " & ("PKSEQ = ") & rs1("tb1_PKSEQ") & ";"
 
-                    rs.Dispose()
+                    Finally
+                        rs.Dispose()
+                    End Try
 
                     '更新実行
                     db.ExecuteSql(SQL)
@@ -279,12 +282,12 @@ Partial Public Class ClsKousin
                 End If
             End If
 
-            rs.Dispose()
-
         Catch ex As Exception
 
             Throw New Exception("Refer " & ex.Message, ex)
 
+        Finally
+            If rs IsNot Nothing Then rs.Dispose()
         End Try
 
     End Function
@@ -343,11 +346,12 @@ Partial Public Class ClsKousin
 
             End If
 
-            rs.Dispose()
         Catch ex As Exception
 
             Throw New Exception("Refer2 " & ex.Message, ex)
 
+        Finally
+            If rs IsNot Nothing Then rs.Dispose()
         End Try
 
 
@@ -384,7 +388,7 @@ Partial Public Class ClsKousin
             If rs.HasRows Then
 
                 rs.Read()
-                Refer3 = CDec(rs(0))
+                If Not IsDBNull(rs(0)) Then Refer3 = CDec(rs(0))
 
             End If
 
