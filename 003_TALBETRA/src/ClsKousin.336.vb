@@ -404,6 +404,8 @@ Public Class ClsMaej
             ' Only the method name is in the message. The cause is kept in the inner exception.
             Throw New Exception("JIS前", ex)
         Finally
+            If myReader2 IsNot Nothing Then myReader2.Dispose()
+            If myReader1 IsNot Nothing Then myReader1.Dispose()
         End Try
 
     End Function
@@ -490,6 +492,8 @@ Public Class ClsMaej
         Catch ex As Exception
             Throw New Exception("JIS前07", ex)
         Finally
+            If myReader2 IsNot Nothing Then myReader2.Dispose()
+            If myReader1 IsNot Nothing Then myReader1.Dispose()
         End Try
 
     End Function
@@ -585,6 +589,8 @@ Public Class ClsMaej
         Catch ex As Exception
             Throw New Exception("JIS前08", ex)
         Finally
+            If myReader2 IsNot Nothing Then myReader2.Dispose()
+            If myReader1 IsNot Nothing Then myReader1.Dispose()
         End Try
 
     End Function
