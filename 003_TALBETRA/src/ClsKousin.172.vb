@@ -74,11 +74,11 @@ Partial Public Class ClsKousin
                     sqlQuery = "UPDATE " & "JISY08F21B" & " SET "
                     ' J0001–J0010 are copied from the JISY08F21C row with the same NENDO, TCD, HCD
                     ' and DIV.
-                    sqlQuery &= " J0001 =  " & "'" & Refer("JISY08F21C", "J0001", "NENDO = '" & dr4("tb1_NENDO") & "'" & " And " & "TCD" & " = " & dr4("tb1_TCD") & " And " & "HCD" & " = " & dr4("tb1_HCD") & " And " & "DIV" & " = " & dr4("tb1_DIV"), "") & "'"
-                    sqlQuery &= ",J0002 =  " & "'" & Refer("JISY08F21C", "J0002", "NENDO = '" & dr4("tb1_NENDO") & "'" & " And " & "TCD" & " = " & dr4("tb1_TCD") & " And " & "HCD" & " = " & dr4("tb1_HCD") & " And " & "DIV" & " = " & dr4("tb1_DIV"), "") & "'"
-                    sqlQuery &= ",J0003 =  " & "'" & Refer("JISY08F21C", "J0003", "NENDO = '" & dr4("tb1_NENDO") & "'" & " And " & "TCD" & " = " & dr4("tb1_TCD") & " And " & "HCD" & " = " & dr4("tb1_HCD") & " And " & "DIV" & " = " & dr4("tb1_DIV"), "") & "'"
-                    sqlQuery &= ",J0004 =  " & "'" & Refer("JISY08F21C", "J0004", "NENDO = '" & dr4("tb1_NENDO") & "'" & " And " & "TCD" & " = " & dr4("tb1_TCD") & " And " & "HCD" & " = " & dr4("tb1_HCD") & " And " & "DIV" & " = " & dr4("tb1_DIV"), "") & "'"
-                    sqlQuery &= ",J0010 =  " & "'" & Refer("JISY08F21C", "J0010", "NENDO = '" & dr4("tb1_NENDO") & "'" & " And " & "TCD" & " = " & dr4("tb1_TCD") & " And " & "HCD" & " = " & dr4("tb1_HCD") & " And " & "DIV" & " = " & dr4("tb1_DIV"), "") & "'"
+                    sqlQuery &= " J0001 =  " & "'" & Refer("JISY08F21C", "J0001", "NENDO = '" & dr4("tb1_NENDO") & "'" & " And " & "TCD" & " = " & dr4("tb1_TCD") & " And " & "HCD" & " = " & dr4("tb1_HCD") & " And " & "DIV" & " = " & dr4("tb1_DIV"), "").Replace("'", "''") & "'"
+                    sqlQuery &= ",J0002 =  " & "'" & Refer("JISY08F21C", "J0002", "NENDO = '" & dr4("tb1_NENDO") & "'" & " And " & "TCD" & " = " & dr4("tb1_TCD") & " And " & "HCD" & " = " & dr4("tb1_HCD") & " And " & "DIV" & " = " & dr4("tb1_DIV"), "").Replace("'", "''") & "'"
+                    sqlQuery &= ",J0003 =  " & "'" & Refer("JISY08F21C", "J0003", "NENDO = '" & dr4("tb1_NENDO") & "'" & " And " & "TCD" & " = " & dr4("tb1_TCD") & " And " & "HCD" & " = " & dr4("tb1_HCD") & " And " & "DIV" & " = " & dr4("tb1_DIV"), "").Replace("'", "''") & "'"
+                    sqlQuery &= ",J0004 =  " & "'" & Refer("JISY08F21C", "J0004", "NENDO = '" & dr4("tb1_NENDO") & "'" & " And " & "TCD" & " = " & dr4("tb1_TCD") & " And " & "HCD" & " = " & dr4("tb1_HCD") & " And " & "DIV" & " = " & dr4("tb1_DIV"), "").Replace("'", "''") & "'"
+                    sqlQuery &= ",J0010 =  " & "'" & Refer("JISY08F21C", "J0010", "NENDO = '" & dr4("tb1_NENDO") & "'" & " And " & "TCD" & " = " & dr4("tb1_TCD") & " And " & "HCD" & " = " & dr4("tb1_HCD") & " And " & "DIV" & " = " & dr4("tb1_DIV"), "").Replace("'", "''") & "'"
                     ' J0013 is the remainder. For example, 1000 - 200 - 100 - 50 = 650.
                     sqlQuery &= ",J0013 =  " & CStr(w_J0011 - w_J0012 - w_J0014 - w_J0015)
                     sqlQuery &= ",J0017 =  " & CStr(w_率)

@@ -76,11 +76,11 @@ Partial Public Class ClsKousin
                     ' takes kk.
                     Dim gp As Decimal = If((r1("tb1_DIV") >= 1 And r1("tb1_DIV") <= 9), ht, If((r1("tb1_DIV") >= 10 And r1("tb1_DIV") <= 18), hk, kk))
                     S = "UPDATE JISY08F41B SET "
-                    S &= " J0001 =  '" & Refer("JISY08F41", "J0001", "NENDO = '" & r1("tb1_NENDO") & "'" & " And " & "TCD" & " = " & r1("tb1_TCD") & " And " & "HCD" & " = " & r1("tb1_HCD") & " And " & "DIV" & " = " & r1("tb1_DIV"), "") & "'"
-                    S &= ",J0002 =  '" & Refer("JISY08F41", "J0002", "NENDO = '" & r1("tb1_NENDO") & "'" & " And " & "TCD" & " = " & r1("tb1_TCD") & " And " & "HCD" & " = " & r1("tb1_HCD") & " And " & "DIV" & " = " & r1("tb1_DIV"), "") & "'"
-                    S &= ",J0003 =  '" & Refer("JISY08F41", "J0003", "NENDO = '" & r1("tb1_NENDO") & "'" & " And " & "TCD" & " = " & r1("tb1_TCD") & " And " & "HCD" & " = " & r1("tb1_HCD") & " And " & "DIV" & " = " & r1("tb1_DIV"), "") & "'"
-                    S &= ",J0004 =  '" & Refer("JISY08F41", "J0004", "NENDO = '" & r1("tb1_NENDO") & "'" & " And " & "TCD" & " = " & r1("tb1_TCD") & " And " & "HCD" & " = " & r1("tb1_HCD") & " And " & "DIV" & " = " & r1("tb1_DIV"), "") & "'"
-                    S &= ",J0010 =  '" & Refer("JISY08F41", "J0010", "NENDO = '" & r1("tb1_NENDO") & "'" & " And " & "TCD" & " = " & r1("tb1_TCD") & " And " & "HCD" & " = " & r1("tb1_HCD") & " And " & "DIV" & " = " & r1("tb1_DIV"), "") & "'"
+                    S &= " J0001 =  '" & Refer("JISY08F41", "J0001", "NENDO = '" & r1("tb1_NENDO") & "'" & " And " & "TCD" & " = " & r1("tb1_TCD") & " And " & "HCD" & " = " & r1("tb1_HCD") & " And " & "DIV" & " = " & r1("tb1_DIV"), "").Replace("'", "''") & "'"
+                    S &= ",J0002 =  '" & Refer("JISY08F41", "J0002", "NENDO = '" & r1("tb1_NENDO") & "'" & " And " & "TCD" & " = " & r1("tb1_TCD") & " And " & "HCD" & " = " & r1("tb1_HCD") & " And " & "DIV" & " = " & r1("tb1_DIV"), "").Replace("'", "''") & "'"
+                    S &= ",J0003 =  '" & Refer("JISY08F41", "J0003", "NENDO = '" & r1("tb1_NENDO") & "'" & " And " & "TCD" & " = " & r1("tb1_TCD") & " And " & "HCD" & " = " & r1("tb1_HCD") & " And " & "DIV" & " = " & r1("tb1_DIV"), "").Replace("'", "''") & "'"
+                    S &= ",J0004 =  '" & Refer("JISY08F41", "J0004", "NENDO = '" & r1("tb1_NENDO") & "'" & " And " & "TCD" & " = " & r1("tb1_TCD") & " And " & "HCD" & " = " & r1("tb1_HCD") & " And " & "DIV" & " = " & r1("tb1_DIV"), "").Replace("'", "''") & "'"
+                    S &= ",J0010 =  '" & Refer("JISY08F41", "J0010", "NENDO = '" & r1("tb1_NENDO") & "'" & " And " & "TCD" & " = " & r1("tb1_TCD") & " And " & "HCD" & " = " & r1("tb1_HCD") & " And " & "DIV" & " = " & r1("tb1_DIV"), "").Replace("'", "''") & "'"
                     ' J0013 uses the figures as read, not the values updated here.
                     S &= ",J0013 =  " & (tk - sd - td - gd)
                     S &= ",J0017 =  " & hh

@@ -120,15 +120,15 @@ Partial Public Class ClsKousin
                         ' J0013 is C − D − F − G, so 1000 − 200 − 100 − 50 = 650.
                         sSql = "UPDATE JISY08KF721 SET "
                         '３内容出力２号通常額
-                        sSql &= " J0001 =  '" & Refer("JISY08F221", "J0001", sSql1, "") & "'"
+                        sSql &= " J0001 =  '" & Refer("JISY08F221", "J0001", sSql1, "").Replace("'", "''") & "'"
                         '４内容出力１号特例額
-                        sSql &= ",J0002 =  '" & Refer("JISY08F221", "J0002", sSql1, "") & "'"
+                        sSql &= ",J0002 =  '" & Refer("JISY08F221", "J0002", sSql1, "").Replace("'", "''") & "'"
                         '５内容出力２号審査減額
-                        sSql &= ",J0003 =  '" & Refer("JISY08F221", "J0003", sSql1, "") & "'"
+                        sSql &= ",J0003 =  '" & Refer("JISY08F221", "J0003", sSql1, "").Replace("'", "''") & "'"
                         '６内容出力２号財政安定化拠出金
-                        sSql &= ",J0004 =  '" & Refer("JISY08F221", "J0004", sSql1, "") & "'"
+                        sSql &= ",J0004 =  '" & Refer("JISY08F221", "J0004", sSql1, "").Replace("'", "''") & "'"
                         '２号通常額A
-                        sSql &= ",J0010 =  '" & Refer("JISY08F221", "J0010", sSql1, "") & "'"
+                        sSql &= ",J0010 =  '" & Refer("JISY08F221", "J0010", sSql1, "").Replace("'", "''") & "'"
                         '２号通常額D
                         sSql &= ",J0013 =  " & (Ｊ0011 - Ｊ0012 - Ｊ0014 - Ｊ0015)
                         'Ｊ0017  Ａ　保険者の精算率	0 	 	数値項目 	

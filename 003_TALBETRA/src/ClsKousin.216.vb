@@ -108,7 +108,7 @@ Partial Public Class ClsKousin
                           & " = " & dr("tb1_HCD") _
                           & " And " & "DIV" _
                           & " = " & dr("tb1_DIV") _
-                          , "") _
+                          , "").Replace("'", "''") _
                         & "'"
                     sql = sql & ",J0002 =  '" & Refer("JISY08F21C", "J0002", _
                           "NENDO = '" & dr("tb1_NENDO") & "'" _
@@ -118,7 +118,7 @@ Partial Public Class ClsKousin
                           & " = " & dr("tb1_HCD") _
                           & " And " & "DIV" _
                           & " = " & dr("tb1_DIV") _
-                          , "") _
+                          , "").Replace("'", "''") _
                         & "'"
                     sql = sql & ",J0003 =  '" & Refer("JISY08F21C", "J0003", _
                           "NENDO = '" & dr("tb1_NENDO") & "'" _
@@ -128,7 +128,7 @@ Partial Public Class ClsKousin
                           & " = " & dr("tb1_HCD") _
                           & " And " & "DIV" _
                           & " = " & dr("tb1_DIV") _
-                          , "") _
+                          , "").Replace("'", "''") _
                         & "'"
                     sql = sql & ",J0004 =  '" & Refer("JISY08F21C", "J0004", _
                           "NENDO = '" & dr("tb1_NENDO") & "'" _
@@ -138,7 +138,7 @@ Partial Public Class ClsKousin
                           & " = " & dr("tb1_HCD") _
                           & " And " & "DIV" _
                           & " = " & dr("tb1_DIV") _
-                          , "") _
+                          , "").Replace("'", "''") _
                         & "'"
                     sql = sql & ",J0010 =  '" & Refer("JISY08F21C", "J0010", _
                           "NENDO = '" & dr("tb1_NENDO") & "'" _
@@ -148,7 +148,7 @@ Partial Public Class ClsKousin
                           & " = " & dr("tb1_HCD") _
                           & " And " & "DIV" _
                           & " = " & dr("tb1_DIV") _
-                          , "") _
+                          , "").Replace("'", "''") _
                         & "'"
                     ' This is B−C−E−F, for example 1000 − 300 − 200 − 100 = 400.
                     sql = sql & ",J0013 =  " & wJ0011 - wJ0012 - wJ0014 - wJ0015

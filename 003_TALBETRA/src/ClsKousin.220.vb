@@ -112,15 +112,15 @@ Partial Public Class ClsKousin
 
 					U_Sql = "UPDATE JISY08KF731 SET "
 					U_Sql += " J0001 =  " & "'" & Refer("JISY08F111", "J0001", _
-								"NENDO = '" & dr("tb1_NENDO") & "'" & " And " & "TCD" & " = " & dr("tb1_TCD") & " And " & "HCD" & " = " & dr("tb1_HCD") & " And " & "DIV" & " = " & dr("tb1_DIV"), "") & "'"
+								"NENDO = '" & dr("tb1_NENDO") & "'" & " And " & "TCD" & " = " & dr("tb1_TCD") & " And " & "HCD" & " = " & dr("tb1_HCD") & " And " & "DIV" & " = " & dr("tb1_DIV"), "").Replace("'", "''") & "'"
 					U_Sql += ",J0002 =  " & "'" & Refer("JISY08F111", "J0002", _
-								"NENDO = '" & dr("tb1_NENDO") & "'" & " And " & "TCD" & " = " & dr("tb1_TCD") & " And " & "HCD" & " = " & dr("tb1_HCD") & " And " & "DIV" & " = " & dr("tb1_DIV"), "") & "'"
+								"NENDO = '" & dr("tb1_NENDO") & "'" & " And " & "TCD" & " = " & dr("tb1_TCD") & " And " & "HCD" & " = " & dr("tb1_HCD") & " And " & "DIV" & " = " & dr("tb1_DIV"), "").Replace("'", "''") & "'"
 					U_Sql += ",J0003 =  " & "'" & Refer("JISY08F111", "J0003", _
-								"NENDO = '" & dr("tb1_NENDO") & "'" & " And " & "TCD" & " = " & dr("tb1_TCD") & " And " & "HCD" & " = " & dr("tb1_HCD") & " And " & "DIV" & " = " & dr("tb1_DIV"), "") & "'"
+								"NENDO = '" & dr("tb1_NENDO") & "'" & " And " & "TCD" & " = " & dr("tb1_TCD") & " And " & "HCD" & " = " & dr("tb1_HCD") & " And " & "DIV" & " = " & dr("tb1_DIV"), "").Replace("'", "''") & "'"
 					U_Sql += ",J0004 =  " & "'" & Refer("JISY08F111", "J0004", _
-								"NENDO = '" & dr("tb1_NENDO") & "'" & " And " & "TCD" & " = " & dr("tb1_TCD") & " And " & "HCD" & " = " & dr("tb1_HCD") & " And " & "DIV" & " = " & dr("tb1_DIV"), "") & "'"
+								"NENDO = '" & dr("tb1_NENDO") & "'" & " And " & "TCD" & " = " & dr("tb1_TCD") & " And " & "HCD" & " = " & dr("tb1_HCD") & " And " & "DIV" & " = " & dr("tb1_DIV"), "").Replace("'", "''") & "'"
 					U_Sql += ",J0010 =  " & "'" & Refer("JISY08F111", "J0010", _
-								"NENDO = '" & dr("tb1_NENDO") & "'" & " And " & "TCD" & " = " & dr("tb1_TCD") & " And " & "HCD" & " = " & dr("tb1_HCD") & " And " & "DIV" & " = " & dr("tb1_DIV"), "") & "'"
+								"NENDO = '" & dr("tb1_NENDO") & "'" & " And " & "TCD" & " = " & dr("tb1_TCD") & " And " & "HCD" & " = " & dr("tb1_HCD") & " And " & "DIV" & " = " & dr("tb1_DIV"), "").Replace("'", "''") & "'"
 					' J0013 is stored without rounding.
 					U_Sql += ",J0013 =  " & 総医療費 - 標準一部負担金相当額 - 食事療養費 - 療養の給付相当額差額調整額
 					U_Sql += ",J0017 =  " & 高額療養費算定対象額

@@ -130,23 +130,23 @@ Partial Public Class ClsKousin
                     SQL2 = SQL2 & " J0001 = " & " '" & Refer("JISY08F41", "J0001", "NENDO = '" & dr("tb1_NENDO") & "'" & _
                                                 " And " & "TCD" & " = " & dr("tb1_TCD") & _
                                                 " And " & "HCD" & " = " & dr("tb1_HCD") & _
-                                                " And " & "DIV" & " = " & dr("tb1_DIV"), "") & "'"
+                                                " And " & "DIV" & " = " & dr("tb1_DIV"), "").Replace("'", "''") & "'"
                     SQL2 = SQL2 & ",J0002 = " & " '" & Refer("JISY08F41", "J0002", "NENDO = '" & dr("tb1_NENDO") & "'" & _
                                                 " And " & "TCD" & " = " & dr("tb1_TCD") & _
                                                 " And " & "HCD" & " = " & dr("tb1_HCD") & _
-                                                " And " & "DIV" & " = " & dr("tb1_DIV"), "") & "'"
+                                                " And " & "DIV" & " = " & dr("tb1_DIV"), "").Replace("'", "''") & "'"
                     SQL2 = SQL2 & ",J0003 = " & " '" & Refer("JISY08F41", "J0003", "NENDO = '" & dr("tb1_NENDO") & "'" & _
                                                 " And " & "TCD" & " = " & dr("tb1_TCD") & _
                                                 " And " & "HCD" & " = " & dr("tb1_HCD") & _
-                                                " And " & "DIV" & " = " & dr("tb1_DIV"), "") & "'"
+                                                " And " & "DIV" & " = " & dr("tb1_DIV"), "").Replace("'", "''") & "'"
                     SQL2 = SQL2 & ",J0004 = " & " '" & Refer("JISY08F41", "J0004", "NENDO = '" & dr("tb1_NENDO") & "'" & _
                                                 " And " & "TCD" & " = " & dr("tb1_TCD") & _
                                                 " And " & "HCD" & " = " & dr("tb1_HCD") & _
-                                                " And " & "DIV" & " = " & dr("tb1_DIV"), "") & "'"
+                                                " And " & "DIV" & " = " & dr("tb1_DIV"), "").Replace("'", "''") & "'"
                     SQL2 = SQL2 & ",J0010 = " & " '" & Refer("JISY08F41", "J0010", "NENDO = '" & dr("tb1_NENDO") & "'" & _
                                                 " And " & "TCD" & " = " & dr("tb1_TCD") & _
                                                 " And " & "HCD" & " = " & dr("tb1_HCD") & _
-                                                " And " & "DIV" & " = " & dr("tb1_DIV"), "") & "'"
+                                                " And " & "DIV" & " = " & dr("tb1_DIV"), "").Replace("'", "''") & "'"
                     ' J0013 is derived, not copied, e.g. 1000 - 200 - 100 - 50 = 650.
                     SQL2 = SQL2 & ",J0013 =  " & w_J0011 - w_J0012 - w_J0014 - w_J0015
                     SQL2 = SQL2 & ",J0017 =  " & w_J0017

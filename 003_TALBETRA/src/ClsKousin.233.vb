@@ -81,11 +81,11 @@ Partial Public Class ClsKousin
                     J0013 = If(db_reader("tb1_DIV") >= "01" And db_reader("tb1_DIV") <= "09", J0013_b, If(db_reader("tb1_DIV") >= "10" And db_reader("tb1_DIV") <= "18", J0019, J0013_a))
 
                     Dim js As String = "UPDATE JISY08F211 SET "
-                    js = js & " J0001 =  '" & Refer("JISY08F111", "J0001", "NENDO = '" & db_reader("tb1_NENDO") & "'" & " And " & "TCD" & " = " & db_reader("tb1_TCD") & " And " & "HCD" & " = " & db_reader("tb1_HCD") & " And " & "DIV" & " = " & db_reader("tb1_DIV"), "") & "'"
-                    js = js & ",J0002 =  '" & Refer("JISY08F111", "J0002", "NENDO = '" & db_reader("tb1_NENDO") & "'" & " And " & "TCD" & " = " & db_reader("tb1_TCD") & " And " & "HCD" & " = " & db_reader("tb1_HCD") & " And " & "DIV" & " = " & db_reader("tb1_DIV"), "") & "'"
-                    js = js & ",J0003 =  '" & Refer("JISY08F111", "J0003", "NENDO = '" & db_reader("tb1_NENDO") & "'" & " And " & "TCD" & " = " & db_reader("tb1_TCD") & " And " & "HCD" & " = " & db_reader("tb1_HCD") & " And " & "DIV" & " = " & db_reader("tb1_DIV"), "") & "'"
-                    js = js & ",J0004 =  '" & Refer("JISY08F111", "J0004", "NENDO = '" & db_reader("tb1_NENDO") & "'" & " And " & "TCD" & " = " & db_reader("tb1_TCD") & " And " & "HCD" & " = " & db_reader("tb1_HCD") & " And " & "DIV" & " = " & db_reader("tb1_DIV"), "") & "'"
-                    js = js & ",J0010 =  '" & Refer("JISY08F111", "J0010", "NENDO = '" & db_reader("tb1_NENDO") & "'" & " And " & "TCD" & " = " & db_reader("tb1_TCD") & " And " & "HCD" & " = " & db_reader("tb1_HCD") & " And " & "DIV" & " = " & db_reader("tb1_DIV"), "") & "'"
+                    js = js & " J0001 =  '" & Refer("JISY08F111", "J0001", "NENDO = '" & db_reader("tb1_NENDO") & "'" & " And " & "TCD" & " = " & db_reader("tb1_TCD") & " And " & "HCD" & " = " & db_reader("tb1_HCD") & " And " & "DIV" & " = " & db_reader("tb1_DIV"), "").Replace("'", "''") & "'"
+                    js = js & ",J0002 =  '" & Refer("JISY08F111", "J0002", "NENDO = '" & db_reader("tb1_NENDO") & "'" & " And " & "TCD" & " = " & db_reader("tb1_TCD") & " And " & "HCD" & " = " & db_reader("tb1_HCD") & " And " & "DIV" & " = " & db_reader("tb1_DIV"), "").Replace("'", "''") & "'"
+                    js = js & ",J0003 =  '" & Refer("JISY08F111", "J0003", "NENDO = '" & db_reader("tb1_NENDO") & "'" & " And " & "TCD" & " = " & db_reader("tb1_TCD") & " And " & "HCD" & " = " & db_reader("tb1_HCD") & " And " & "DIV" & " = " & db_reader("tb1_DIV"), "").Replace("'", "''") & "'"
+                    js = js & ",J0004 =  '" & Refer("JISY08F111", "J0004", "NENDO = '" & db_reader("tb1_NENDO") & "'" & " And " & "TCD" & " = " & db_reader("tb1_TCD") & " And " & "HCD" & " = " & db_reader("tb1_HCD") & " And " & "DIV" & " = " & db_reader("tb1_DIV"), "").Replace("'", "''") & "'"
+                    js = js & ",J0010 =  '" & Refer("JISY08F111", "J0010", "NENDO = '" & db_reader("tb1_NENDO") & "'" & " And " & "TCD" & " = " & db_reader("tb1_TCD") & " And " & "HCD" & " = " & db_reader("tb1_HCD") & " And " & "DIV" & " = " & db_reader("tb1_DIV"), "").Replace("'", "''") & "'"
                     js = js & ",J0013 =  " & (readJ0011 - readJ0012 - readJ0014 - readJ0015) 'J13'
                     js = js & ",J0017 =  " & J0017 '＜更新＞
                     js = js & ",J0018 =  " & J0018 '＜更新＞

@@ -94,11 +94,11 @@ Partial Public Class ClsKousin
                     sqlw = "UPDATE JISY09F41 SET "
                     ' クエリー更新パラメータ設定
 
-                    sqlw += " J0001 =  '" & Refer("JISY08F41", "J0001", "NENDO = '" & rs.Item("tb1_NENDO") & "'" & " And " & "TCD" & " = " & rs.Item("tb1_TCD") & " And " & "HCD" & " = " & rs.Item("tb1_HCD") & " And " & "DIV" & " = " & rs.Item("tb1_DIV"), "") & "'"
-                    sqlw += ",J0002 =  '" & Refer("JISY08F41", "J0002", "NENDO = '" & rs.Item("tb1_NENDO") & "'" & " And " & "TCD" & " = " & rs.Item("tb1_TCD") & " And " & "HCD" & " = " & rs.Item("tb1_HCD") & " And " & "DIV" & " = " & rs.Item("tb1_DIV"), "") & "'"
-                    sqlw += ",J0003 =  '" & Refer("JISY08F41", "J0003", "NENDO = '" & rs.Item("tb1_NENDO") & "'" & " And " & "TCD" & " = " & rs.Item("tb1_TCD") & " And " & "HCD" & " = " & rs.Item("tb1_HCD") & " And " & "DIV" & " = " & rs.Item("tb1_DIV"), "") & "'"
-                    sqlw += ",J0004 =  '" & Refer("JISY08F41", "J0004", "NENDO = '" & rs.Item("tb1_NENDO") & "'" & " And " & "TCD" & " = " & rs.Item("tb1_TCD") & " And " & "HCD" & " = " & rs.Item("tb1_HCD") & " And " & "DIV" & " = " & rs.Item("tb1_DIV"), "") & "'"
-                    sqlw += ",J0010 =  '" & Refer("JISY08F41", "J0010", "NENDO = '" & rs.Item("tb1_NENDO") & "'" & " And " & "TCD" & " = " & rs.Item("tb1_TCD") & " And " & "HCD" & " = " & rs.Item("tb1_HCD") & " And " & "DIV" & " = " & rs.Item("tb1_DIV"), "") & "'"
+                    sqlw += " J0001 =  '" & Refer("JISY08F41", "J0001", "NENDO = '" & rs.Item("tb1_NENDO") & "'" & " And " & "TCD" & " = " & rs.Item("tb1_TCD") & " And " & "HCD" & " = " & rs.Item("tb1_HCD") & " And " & "DIV" & " = " & rs.Item("tb1_DIV"), "").Replace("'", "''") & "'"
+                    sqlw += ",J0002 =  '" & Refer("JISY08F41", "J0002", "NENDO = '" & rs.Item("tb1_NENDO") & "'" & " And " & "TCD" & " = " & rs.Item("tb1_TCD") & " And " & "HCD" & " = " & rs.Item("tb1_HCD") & " And " & "DIV" & " = " & rs.Item("tb1_DIV"), "").Replace("'", "''") & "'"
+                    sqlw += ",J0003 =  '" & Refer("JISY08F41", "J0003", "NENDO = '" & rs.Item("tb1_NENDO") & "'" & " And " & "TCD" & " = " & rs.Item("tb1_TCD") & " And " & "HCD" & " = " & rs.Item("tb1_HCD") & " And " & "DIV" & " = " & rs.Item("tb1_DIV"), "").Replace("'", "''") & "'"
+                    sqlw += ",J0004 =  '" & Refer("JISY08F41", "J0004", "NENDO = '" & rs.Item("tb1_NENDO") & "'" & " And " & "TCD" & " = " & rs.Item("tb1_TCD") & " And " & "HCD" & " = " & rs.Item("tb1_HCD") & " And " & "DIV" & " = " & rs.Item("tb1_DIV"), "").Replace("'", "''") & "'"
+                    sqlw += ",J0010 =  '" & Refer("JISY08F41", "J0010", "NENDO = '" & rs.Item("tb1_NENDO") & "'" & " And " & "TCD" & " = " & rs.Item("tb1_TCD") & " And " & "HCD" & " = " & rs.Item("tb1_HCD") & " And " & "DIV" & " = " & rs.Item("tb1_DIV"), "").Replace("'", "''") & "'"
 
 
                     ' Example: 1000 − 200 − 100 − 50 = 650.
