@@ -99,11 +99,11 @@ Partial Public Class ClsKousin
                         wc1 += "," & rc("tb1_HCD").ToString
                         wc1 += ",'" & rc("tb1_DIV") & "'"
                         wc1 += ",'" & rc("tb1_CHKKEY") & "'"
-                        wc1 += ",'" & rc("tb1_J0001") & "'"
-                        wc1 += ",'" & rc("tb1_J0002") & "'"
-                        wc1 += ",'" & rc("tb1_J0003") & "'"
-                        wc1 += ",'" & rc("tb1_J0004") & "'"
-                        wc1 += ",'" & rc("tb1_J0010") & "'"
+                        wc1 += ",'" & Replace(rc("tb1_J0001") & "", "'", "''") & "'"
+                        wc1 += ",'" & Replace(rc("tb1_J0002") & "", "'", "''") & "'"
+                        wc1 += ",'" & Replace(rc("tb1_J0003") & "", "'", "''") & "'"
+                        wc1 += ",'" & Replace(rc("tb1_J0004") & "", "'", "''") & "'"
+                        wc1 += ",'" & Replace(rc("tb1_J0010") & "", "'", "''") & "'"
                         ' J0040 is the day count net of re-examination cuts for this row plus the
                         ' same net for its partner row DIV+18. The minus and plus bind before the
                         ' concatenation. Example: DIV 05 with J0011 10 and J0014 2, partner DIV 23

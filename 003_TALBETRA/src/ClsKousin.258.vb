@@ -168,13 +168,13 @@ Partial Public Class ClsKousin
                     ' it becomes the two-digit suffix of the target columns; for example, DIV 12
                     ' gives 3, so the values go to J200103, J204103 and so on.
                     Dim intJ2001 As Integer = dr1("tb2_DIV") - 9
-                    strUpdSql += ",J2001" & intJ2001.ToString("d2") & "='" & dr1("tb2_J0001") & "'"
-                    strUpdSql += ",J2002" & intJ2001.ToString("d2") & "='" & dr1("tb2_J0002") & "'"
-                    strUpdSql += ",J2003" & intJ2001.ToString("d2") & "='" & dr1("tb2_J0003") & "'"
-                    strUpdSql += ",J2004" & intJ2001.ToString("d2") & "='" & dr1("tb2_J0004") & "'"
+                    strUpdSql += ",J2001" & intJ2001.ToString("d2") & "='" & Replace(dr1("tb2_J0001") & "", "'", "''") & "'"
+                    strUpdSql += ",J2002" & intJ2001.ToString("d2") & "='" & Replace(dr1("tb2_J0002") & "", "'", "''") & "'"
+                    strUpdSql += ",J2003" & intJ2001.ToString("d2") & "='" & Replace(dr1("tb2_J0003") & "", "'", "''") & "'"
+                    strUpdSql += ",J2004" & intJ2001.ToString("d2") & "='" & Replace(dr1("tb2_J0004") & "", "'", "''") & "'"
                     ' The count category is written as a quoted text value, while the counts,
                     ' rates and amounts below are written as unquoted numbers.
-                    strUpdSql += ",J2040" & intJ2001.ToString("d2") & "='" & dr1("tb2_J0040") & "'"     '人数区分
+                    strUpdSql += ",J2040" & intJ2001.ToString("d2") & "='" & Replace(dr1("tb2_J0040") & "", "'", "''") & "'"     '人数区分
                     strUpdSql += ",J2041" & intJ2001.ToString("d2") & "=" & CType(J0041_1, String)       '人数
                     strUpdSql += ",J2044" & intJ2001.ToString("d2") & "=" & CType(J0044_1, String)       '交付率
                     ' Grant amount is count × rate, rounded to a whole number by cm.Round. For

@@ -90,12 +90,12 @@ Partial Public Class ClsKousin
                     Sqlins += "," & OdbcReader("tb1_HCD").ToString
                     Sqlins += ",'" & OdbcReader("tb1_DIV") & "'"
                     Sqlins += ",'" & OdbcReader("tb1_CHKKEY") & "'"
-                    Sqlins += ",'" & OdbcReader("tb1_J0001") & "'"
-                    Sqlins += ",'" & OdbcReader("tb1_J0002") & "'"
-                    Sqlins += ",'" & OdbcReader("tb1_J0003") & "'"
-                    Sqlins += ",'" & OdbcReader("tb1_J0004") & "'"
+                    Sqlins += ",'" & Replace(OdbcReader("tb1_J0001") & "", "'", "''") & "'"
+                    Sqlins += ",'" & Replace(OdbcReader("tb1_J0002") & "", "'", "''") & "'"
+                    Sqlins += ",'" & Replace(OdbcReader("tb1_J0003") & "", "'", "''") & "'"
+                    Sqlins += ",'" & Replace(OdbcReader("tb1_J0004") & "", "'", "''") & "'"
                     'J0040
-                    Sqlins += ",'" & OdbcReader("tb1_J0010") & "'"
+                    Sqlins += ",'" & Replace(OdbcReader("tb1_J0010") & "", "'", "''") & "'"
                     'J0041
                     Sqlins += "," & Refer2("JISY08KF731", "J0011-J0014",
                      "NENDO = '" & OdbcReader("tb1_NENDO") & "'" &

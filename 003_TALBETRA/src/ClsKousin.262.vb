@@ -75,12 +75,12 @@ Partial Public Class ClsKousin
                     ss = ss & "," & tr1("tb1_HCD").ToString
                     ss = ss & "," & "'" & tr1("tb1_DIV") & "'"
                     ss = ss & "," & "'" & tr1("tb1_CHKKEY") & "'"
-                    ss = ss & "," & "'" & tr1("tb1_J0001") & "'"
-                    ss = ss & "," & "'" & tr1("tb1_J0002") & "'"
-                    ss = ss & "," & "'" & tr1("tb1_J0003") & "'"
-                    ss = ss & "," & "'" & tr1("tb1_J0004") & "'"
+                    ss = ss & "," & "'" & Replace(tr1("tb1_J0001") & "", "'", "''") & "'"
+                    ss = ss & "," & "'" & Replace(tr1("tb1_J0002") & "", "'", "''") & "'"
+                    ss = ss & "," & "'" & Replace(tr1("tb1_J0003") & "", "'", "''") & "'"
+                    ss = ss & "," & "'" & Replace(tr1("tb1_J0004") & "", "'", "''") & "'"
 
-                    ss = ss & "," & "'" & tr1("tb1_J0010") & "'"
+                    ss = ss & "," & "'" & Replace(tr1("tb1_J0010") & "", "'", "''") & "'"
                     '支給（カ　ラ）
                     ss = ss & "," & Refer2("JISY08KF741", "J0011-J0014", "NENDO = '" & tr1("tb1_NENDO") & "' And TCD = " & tr1("tb1_TCD") & " And HCD = " & tr1("tb1_HCD") & " And DIV = " & tr1("tb1_DIV") & " And KBN = '7411'", "") + Refer2("JISY08KF741", "J0011-J0014", "NENDO = '" & tr1("tb1_NENDO") & "' And TCD = " & tr1("tb1_TCD") & " And HCD = " & tr1("tb1_HCD") & " And DIV = " & tr1("tb1_DIV") + 18 & " And KBN = '7411'", "") + 0
                     ss = ss & ",0"

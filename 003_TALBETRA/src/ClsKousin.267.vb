@@ -389,19 +389,19 @@ Partial Public Class ClsKousin
                                 & ",'" & myReader("tb1_CHKKEY") & "'"
 
                     ins_sql = ins_sql _
-                                & ",'" & myReader("tb1_J0001") & "'"
+                                & ",'" & Replace(myReader("tb1_J0001") & "", "'", "''") & "'"
 
                     ins_sql = ins_sql _
-                                & ",'" & myReader("tb1_J0002") & "'"
+                                & ",'" & Replace(myReader("tb1_J0002") & "", "'", "''") & "'"
 
                     ins_sql = ins_sql _
-                                & ",'" & myReader("tb1_J0003") & "'"
+                                & ",'" & Replace(myReader("tb1_J0003") & "", "'", "''") & "'"
 
                     ins_sql = ins_sql _
-                                & ",'" & myReader("tb1_J0004") & "'"
+                                & ",'" & Replace(myReader("tb1_J0004") & "", "'", "''") & "'"
 
                     ins_sql = ins_sql _
-                                & ",'" & myReader("tb1_J0010") & "'"                '標準負担額(世帯合算額)
+                                & ",'" & Replace(myReader("tb1_J0010") & "", "'", "''") & "'"                '標準負担額(世帯合算額)
 
                     ins_sql = ins_sql _
                                 & "," _

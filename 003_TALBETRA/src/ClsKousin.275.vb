@@ -404,11 +404,11 @@ Partial Public Class ClsKousin
                     ' Only this one suffix group is written. The other groups of the row keep what
                     ' they held, so values from earlier runs stay unless J060121更22 has cleared
                     ' them.
-                    S110ss += ",J2001" & J.ToString("d2") & "='" & tb1!tb2_J0001 & "'"
-                    S110ss += ",J2002" & J.ToString("d2") & "='" & tb1!tb2_J0002 & "'"
-                    S110ss += ",J2003" & J.ToString("d2") & "='" & tb1!tb2_J0003 & "'"
-                    S110ss += ",J2004" & J.ToString("d2") & "='" & tb1!tb2_J0004 & "'"
-                    S110ss += ",J2040" & J.ToString("d2") & "='" & tb1!tb2_J0040 & "'"
+                    S110ss += ",J2001" & J.ToString("d2") & "='" & Replace(tb1!tb2_J0001 & "", "'", "''") & "'"
+                    S110ss += ",J2002" & J.ToString("d2") & "='" & Replace(tb1!tb2_J0002 & "", "'", "''") & "'"
+                    S110ss += ",J2003" & J.ToString("d2") & "='" & Replace(tb1!tb2_J0003 & "", "'", "''") & "'"
+                    S110ss += ",J2004" & J.ToString("d2") & "='" & Replace(tb1!tb2_J0004 & "", "'", "''") & "'"
+                    S110ss += ",J2040" & J.ToString("d2") & "='" & Replace(tb1!tb2_J0040 & "", "'", "''") & "'"
                     ' Counts and amounts go into the SQL unquoted as numbers, while the J0001 to
                     ' J0040 items above are quoted as text.
                     S110ss += ",J2041" & J.ToString("d2") & "=" & J2041 & ""

@@ -94,11 +94,11 @@ Partial Public Class ClsKousin
                     sql = sql & "," & rs("tb1_HCD").ToString
                     sql = sql & ",'" & rs("tb1_DIV") & "'"
                     sql = sql & ",'" & rs("tb1_CHKKEY") & "'"
-                    sql = sql & ",'" & rs("tb1_J0001") & "'"
-                    sql = sql & ",'" & rs("tb1_J0002") & "'"
-                    sql = sql & ",'" & rs("tb1_J0003") & "'"
-                    sql = sql & ",'" & rs("tb1_J0004") & "'"
-                    sql = sql & ",'" & rs("tb1_J0010") & "'"
+                    sql = sql & ",'" & Replace(rs("tb1_J0001") & "", "'", "''") & "'"
+                    sql = sql & ",'" & Replace(rs("tb1_J0002") & "", "'", "''") & "'"
+                    sql = sql & ",'" & Replace(rs("tb1_J0003") & "", "'", "''") & "'"
+                    sql = sql & ",'" & Replace(rs("tb1_J0004") & "", "'", "''") & "'"
+                    sql = sql & ",'" & Replace(rs("tb1_J0010") & "", "'", "''") & "'"
                     ' J0041 is the KBN 7321 total for this DIV plus its DIV+18 partner. + binds
                     ' tighter than &, so DIV+18 and the two totals are added as numbers before
                     ' they are appended.

@@ -108,11 +108,11 @@ Partial Public Class ClsKousin
                     sSql2 = sSql2 & "," & dr("tb1_HCD").ToString & ""
                     sSql2 = sSql2 & "," & "'" & dr("tb1_DIV") & "'"
                     sSql2 = sSql2 & "," & "'" & dr("tb1_CHKKEY") & "'"
-                    sSql2 = sSql2 & "," & "'" & dr("tb1_J0001") & "'"
-                    sSql2 = sSql2 & "," & "'" & dr("tb1_J0002") & "'"
-                    sSql2 = sSql2 & "," & "'" & dr("tb1_J0003") & "'"
-                    sSql2 = sSql2 & "," & "'" & dr("tb1_J0004") & "'"
-                    sSql2 = sSql2 & "," & "'" & dr("tb1_J0010") & "'"
+                    sSql2 = sSql2 & "," & "'" & Replace(dr("tb1_J0001") & "", "'", "''") & "'"
+                    sSql2 = sSql2 & "," & "'" & Replace(dr("tb1_J0002") & "", "'", "''") & "'"
+                    sSql2 = sSql2 & "," & "'" & Replace(dr("tb1_J0003") & "", "'", "''") & "'"
+                    sSql2 = sSql2 & "," & "'" & Replace(dr("tb1_J0004") & "", "'", "''") & "'"
+                    sSql2 = sSql2 & "," & "'" & Replace(dr("tb1_J0010") & "", "'", "''") & "'"
                     ' Carried-over amount is this row's J0011 minus J0014, plus the same
                     ' difference read from the row with DIV + 18. For example, 5000 - 1200 + 300
                     ' from the partner row gives 4100. J0041 and J0045 always start at 0.

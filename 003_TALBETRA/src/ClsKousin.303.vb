@@ -108,15 +108,15 @@ Partial Public Class ClsKousin
                     'CHKKEY
                     strSQL += "," & "'" & RS("tb1_CHKKEY").ToString.Substring(0, 15) & RS("tb1_DIV") + 30 & "'"
                     '施設，在宅，歯科の識別
-                    strSQL += "," & "'" & RS("tb1_J0001") & "'"
+                    strSQL += "," & "'" & Replace(RS("tb1_J0001") & "", "'", "''") & "'"
                     'ブロック
-                    strSQL += "," & "'" & RS("tb1_J0002") & "'"
+                    strSQL += "," & "'" & Replace(RS("tb1_J0002") & "", "'", "''") & "'"
                     '点数表
-                    strSQL += "," & "'" & RS("tb1_J0003") & "'"
+                    strSQL += "," & "'" & Replace(RS("tb1_J0003") & "", "'", "''") & "'"
                     '適用年月
-                    strSQL += "," & "'" & RS("tb1_J0004") & "'"
+                    strSQL += "," & "'" & Replace(RS("tb1_J0004") & "", "'", "''") & "'"
                     '支給件数
-                    strSQL += "," & "'" & RS("tb1_J0010") & "'"
+                    strSQL += "," & "'" & Replace(RS("tb1_J0010") & "", "'", "''") & "'"
                     '日数回数
                     strSQL += "," & "'" & i給付額 + kidk & "'"
                     '決定点数
@@ -239,15 +239,15 @@ Partial Public Class ClsKousin
                     'CHKKEY
                     strSQL += "," & "'" & RS("tb1_CHKKEY").ToString.Substring(0, 15) & RS("tb1_DIV") + 30 & "'"
                     '施設，在宅，歯科の識別
-                    strSQL += "," & "'" & RS("tb1_J0001") & "'"
+                    strSQL += "," & "'" & Replace(RS("tb1_J0001") & "", "'", "''") & "'"
                     'ブロック
-                    strSQL += "," & "'" & RS("tb1_J0002") & "'"
+                    strSQL += "," & "'" & Replace(RS("tb1_J0002") & "", "'", "''") & "'"
                     '点数表
-                    strSQL += "," & "'" & RS("tb1_J0003") & "'"
+                    strSQL += "," & "'" & Replace(RS("tb1_J0003") & "", "'", "''") & "'"
                     '適用年月
-                    strSQL += "," & "'" & RS("tb1_J0004") & "'"
+                    strSQL += "," & "'" & Replace(RS("tb1_J0004") & "", "'", "''") & "'"
                     '支給件数
-                    strSQL += "," & "'" & RS("tb1_J0010") & "'"
+                    strSQL += "," & "'" & Replace(RS("tb1_J0010") & "", "'", "''") & "'"
                     '日数回数
                     strSQL += "," & "'" & i給付額 + kidk & "'"
                     '決定点数

@@ -203,11 +203,11 @@ Partial Public Class ClsKousin
                     Dim gHNbr As Integer = odr("tb2_DIV")
                     ' Code columns are quoted as text. The amount columns further down are written
                     ' as bare numbers.
-                    sql += ",J2001" & gHNbr.ToString("d2") & "='" & odr("tb2_J0001") & "'"
-                    sql += ",J2002" & gHNbr.ToString("d2") & "='" & odr("tb2_J0002") & "'"
-                    sql += ",J2003" & gHNbr.ToString("d2") & "='" & odr("tb2_J0003") & "'"
-                    sql += ",J2004" & gHNbr.ToString("d2") & "='" & odr("tb2_J0004") & "'"
-                    sql += ",J2040" & gHNbr.ToString("d2") & "='" & odr("tb2_J0040") & "'"
+                    sql += ",J2001" & gHNbr.ToString("d2") & "='" & Replace(odr("tb2_J0001") & "", "'", "''") & "'"
+                    sql += ",J2002" & gHNbr.ToString("d2") & "='" & Replace(odr("tb2_J0002") & "", "'", "''") & "'"
+                    sql += ",J2003" & gHNbr.ToString("d2") & "='" & Replace(odr("tb2_J0003") & "", "'", "''") & "'"
+                    sql += ",J2004" & gHNbr.ToString("d2") & "='" & Replace(odr("tb2_J0004") & "", "'", "''") & "'"
+                    sql += ",J2040" & gHNbr.ToString("d2") & "='" & Replace(odr("tb2_J0040") & "", "'", "''") & "'"
                     sql += ",J2041" & gHNbr.ToString("d2") & "=" & J2041
                     sql += ",J2044" & gHNbr.ToString("d2") & "=" & J2044
                     sql += ",J2045" & gHNbr.ToString("d2") & "=" & J2045

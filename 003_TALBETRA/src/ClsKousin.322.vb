@@ -173,11 +173,11 @@ Partial Public Class ClsKousin
 
                     ' Text values are quoted here, while the three decimal values below are
                     ' written bare.
-                    Setもじれつ &= ",J2001" & MKEY.ToString("d2") & "=" & "'" & dtb("tb2_J0001") & "'"
-                    Setもじれつ &= ",J2002" & MKEY.ToString("d2") & "=" & "'" & dtb("tb2_J0002") & "'"
-                    Setもじれつ &= ",J2003" & MKEY.ToString("d2") & "=" & "'" & dtb("tb2_J0003") & "'"
-                    Setもじれつ &= ",J2004" & MKEY.ToString("d2") & "=" & "'" & dtb("tb2_J0004") & "'"
-                    Setもじれつ &= ",J2040" & MKEY.ToString("d2") & "=" & "'" & dtb("tb2_J0040") & "'"
+                    Setもじれつ &= ",J2001" & MKEY.ToString("d2") & "=" & "'" & Replace(dtb("tb2_J0001") & "", "'", "''") & "'"
+                    Setもじれつ &= ",J2002" & MKEY.ToString("d2") & "=" & "'" & Replace(dtb("tb2_J0002") & "", "'", "''") & "'"
+                    Setもじれつ &= ",J2003" & MKEY.ToString("d2") & "=" & "'" & Replace(dtb("tb2_J0003") & "", "'", "''") & "'"
+                    Setもじれつ &= ",J2004" & MKEY.ToString("d2") & "=" & "'" & Replace(dtb("tb2_J0004") & "", "'", "''") & "'"
+                    Setもじれつ &= ",J2040" & MKEY.ToString("d2") & "=" & "'" & Replace(dtb("tb2_J0040") & "", "'", "''") & "'"
 
                     '2018(H30)追加
                     Setもじれつ &= ",J2041" & MKEY.ToString("d2") & "=" & wJ0041
