@@ -82,4 +82,34 @@ Public Class FormsBRuleTests
         Assert.Equal("附表の合計と一致", TestDb.Value("SELECT ﾁｪｯｸ内容 FROM HJERR WHERE TCD = 33 AND HCD = 134 AND ERRCD = 'EJ71502'"))
     End Sub
 
+    ''' <summary>
+    ''' 附表の事業名（J07032F更1・J07046F更1、県 65）：事業名に引用符があっても J0010 に写し、処理は止まらない
+    ''' </summary>
+    <Fact>
+    Public Sub 附表の更新は引用符を含む事業名も写す()
+        For Each t As String In {"JISY08F111", "JISY08F41", "JISY08F41B", "保険者マスタ"}
+            TestDb.Exec("DELETE FROM " & t & " WHERE TCD = 65")
+        Next
+        TestDb.Exec("DELETE FROM 附表事業名 WHERE CD = '650101'")
+        TestDb.Exec("INSERT INTO 保険者マスタ (TCD, HCD, HNM, SEL) VALUES (65, 165, 'a', 1)")
+        TestDb.Exec("INSERT INTO 附表事業名 (NENDO, CD, 中名称, 区分, 調整率) VALUES ('2024/01/01', '650101', ?, 2, 1)", "O'Hara")
+        TestDb.Exec("INSERT INTO JISY08F111 (NENDO, TCD, HCD, DIV, J0001) VALUES ('2024/01/01', 65, 165, 1, '650101')")
+        TestDb.Exec("INSERT INTO JISY08F41 (NENDO, TCD, HCD, DIV, J0001, J0010) VALUES ('2024/01/01', 65, 165, 1, '650101', ?)", "O'Hara")
+        TestDb.Exec("INSERT INTO JISY08F41B (NENDO, TCD, HCD, DIV) VALUES ('2024/01/01', 65, 165, 1)")
+        Dim kou As New ClsKousin
+        kou.Open()
+        kou.gﾈﾝﾄﾞ = nendo
+        kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = 65
+        kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = 165
+        Try
+            kou.J07032F更1(0)
+            kou.J07046F更1(0)
+        Finally
+            kou.Close()
+        End Try
+        Assert.Equal("O'Hara", TestDb.Value("SELECT J0010 FROM JISY08F111 WHERE TCD = 65 AND HCD = 165"))
+        Assert.Equal("O'Hara", TestDb.Value("SELECT J0010 FROM JISY08F41B WHERE TCD = 65 AND HCD = 165"))
+        TestDb.Exec("DELETE FROM 附表事業名 WHERE CD = '650101'")
+    End Sub
+
 End Class
