@@ -10,6 +10,7 @@ Partial Public Class ClsKousin
     ''' </summary>
     Public Function JBG公集2() As Boolean
         Dim RecJ As OdbcDataReader = Nothing
+        Dim RecC As OdbcDataReader = Nothing
         JBG公集2 = False
         '地方公共団体
         Dim S As String = "select "
@@ -76,7 +77,7 @@ Partial Public Class ClsKousin
                     S = S & ",tb1.JB0105 as tb1_JB0105"
                     S += " from JBNG as tb1"
                     S &= " where PKSEQ = " & RecJ("tb1_PKSEQ") & ";"
-                    Dim RecC As OdbcDataReader = db.ExecuteSql2(S)
+                    RecC = db.ExecuteSql2(S)
                     ' The row was just listed by key, so one row is expected. If none is returned,
                     ' the column reads below throw.
                     RecC.Read()
@@ -168,6 +169,7 @@ Partial Public Class ClsKousin
             ' The method name is prefixed and the original error is kept as the inner exception.
             Throw New Exception("JBG公集2 " & ex.Message, ex)
         Finally
+            If RecC IsNot Nothing Then RecC.Dispose()
             If RecJ IsNot Nothing Then RecJ.Dispose()
         End Try
     End Function
