@@ -147,11 +147,11 @@ Partial Public Class ClsKousin
                     Dim sqlstr1 As String
                     sqlstr1 = "UPDATE JISY07001 SET "
 
-                    sqlstr1 += " J2001" & div1.ToString("d2") & "='" + dr("tb2_J0001") + "'"
-                    sqlstr1 += ",J2002" & div1.ToString("d2") & "='" + dr("tb2_J0002") + "'"
-                    sqlstr1 += ",J2003" & div1.ToString("d2") & "='" + dr("tb2_J0003") + "'"
-                    sqlstr1 += ",J2004" & div1.ToString("d2") & "='" + dr("tb2_J0004") + "'"
-                    sqlstr1 += ",J2040" & div1.ToString("d2") & "='" + dr("tb2_J0040") + "'"
+                    sqlstr1 += " J2001" & div1.ToString("d2") & "='" + dr("tb2_J0001").ToString().Replace("'", "''") + "'"
+                    sqlstr1 += ",J2002" & div1.ToString("d2") & "='" + dr("tb2_J0002").ToString().Replace("'", "''") + "'"
+                    sqlstr1 += ",J2003" & div1.ToString("d2") & "='" + dr("tb2_J0003").ToString().Replace("'", "''") + "'"
+                    sqlstr1 += ",J2004" & div1.ToString("d2") & "='" + dr("tb2_J0004").ToString().Replace("'", "''") + "'"
+                    sqlstr1 += ",J2040" & div1.ToString("d2") & "='" + dr("tb2_J0040").ToString().Replace("'", "''") + "'"
                     sqlstr1 += ",J2041" & div1.ToString("d2") & "=" & dr("tb2_J0041")
 
                     sqlstr1 += ",J2044" & div1.ToString("d2") & "=" & dr("tb2_J0044")

@@ -104,11 +104,11 @@ Partial Public Class ClsKousin
                 While dr.Read = True
                     Dim J2DIV As Integer = dr("tb2_DIV")
                     KOUSIN = "UPDATE JISY07001 SET "
-                    KOUSIN += " J2001" & J2DIV.ToString("d2") & "='" + dr("tb2_J0001") + "'"
-                    KOUSIN += ",J2002" & J2DIV.ToString("d2") & "='" + dr("tb2_J0002") + "'"
-                    KOUSIN += ",J2003" & J2DIV.ToString("d2") & "='" + dr("tb2_J0003") + "'"
-                    KOUSIN += ",J2004" & J2DIV.ToString("d2") & "='" + dr("tb2_J0004") + "'"
-                    KOUSIN += ",J2040" & J2DIV.ToString("d2") & "='" + dr("tb2_J0040") + "'"
+                    KOUSIN += " J2001" & J2DIV.ToString("d2") & "='" + dr("tb2_J0001").ToString().Replace("'", "''") + "'"
+                    KOUSIN += ",J2002" & J2DIV.ToString("d2") & "='" + dr("tb2_J0002").ToString().Replace("'", "''") + "'"
+                    KOUSIN += ",J2003" & J2DIV.ToString("d2") & "='" + dr("tb2_J0003").ToString().Replace("'", "''") + "'"
+                    KOUSIN += ",J2004" & J2DIV.ToString("d2") & "='" + dr("tb2_J0004").ToString().Replace("'", "''") + "'"
+                    KOUSIN += ",J2040" & J2DIV.ToString("d2") & "='" + dr("tb2_J0040").ToString().Replace("'", "''") + "'"
                     KOUSIN += ",J2041" & J2DIV.ToString("d2") & "=" & dr("tb2_J0041")
                     KOUSIN += ",J2044" & J2DIV.ToString("d2") & "=" & dr("tb2_J0044")
                     KOUSIN += ",J2045" & J2DIV.ToString("d2") & "=" & String.Format("{0:###########0}", cm.Round(CDec(dr("tb2_J0041") * dr("tb2_J0044")), 0, 1))

@@ -191,11 +191,11 @@ Partial Public Class ClsKousin
                     strSQL = "UPDATE JISY07001B SET "
                     ' The codes are written quoted as text. J0041 and J0044 are written unquoted
                     ' as numbers.
-                    strSQL = strSQL & " J1001" & DIV.ToString("d2") & "='" + rs.Item("tb2_J0001") + "'"
-                    strSQL = strSQL & ",J1002" & DIV.ToString("d2") & "='" + rs.Item("tb2_J0002") + "'"
-                    strSQL = strSQL & ",J1003" & DIV.ToString("d2") & "='" + rs.Item("tb2_J0003") + "'"
-                    strSQL = strSQL & ",J1004" & DIV.ToString("d2") & "='" + rs.Item("tb2_J0004") + "'"
-                    strSQL = strSQL & ",J1040" & DIV.ToString("d2") & "='" + rs.Item("tb2_J0040") + "'"
+                    strSQL = strSQL & " J1001" & DIV.ToString("d2") & "='" + rs.Item("tb2_J0001").ToString().Replace("'", "''") + "'"
+                    strSQL = strSQL & ",J1002" & DIV.ToString("d2") & "='" + rs.Item("tb2_J0002").ToString().Replace("'", "''") + "'"
+                    strSQL = strSQL & ",J1003" & DIV.ToString("d2") & "='" + rs.Item("tb2_J0003").ToString().Replace("'", "''") + "'"
+                    strSQL = strSQL & ",J1004" & DIV.ToString("d2") & "='" + rs.Item("tb2_J0004").ToString().Replace("'", "''") + "'"
+                    strSQL = strSQL & ",J1040" & DIV.ToString("d2") & "='" + rs.Item("tb2_J0040").ToString().Replace("'", "''") + "'"
                     strSQL = strSQL & ",J1041" & DIV.ToString("d2") & "=" & rs.Item("tb2_J0041")
                     ' The following J1045xx is J0041 times J0044, rounded by cm.Round and
                     ' formatted with no decimals or group separators. For example, 12 times 350

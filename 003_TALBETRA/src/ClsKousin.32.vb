@@ -187,11 +187,11 @@ Partial Public Class ClsKousin
                     w_div = rs("tb2_DIV")
                     ' The work DIV becomes a two-digit column suffix. For example, DIV 3 gives
                     ' "03", so J0001 lands in J100103.
-                    strSQL += (",J1001" & w_div.ToString("d2") & "='" & rs("tb2_J0001") & "'")
-                    strSQL += (",J1002" & w_div.ToString("d2") & "='" & rs("tb2_J0002") & "'")
-                    strSQL += (",J1003" & w_div.ToString("d2") & "='" & rs("tb2_J0003") & "'")
-                    strSQL += (",J1004" & w_div.ToString("d2") & "='" & rs("tb2_J0004") & "'")
-                    strSQL += (",J1040" & w_div.ToString("d2") & "='" & rs("tb2_J0040") & "'")
+                    strSQL += (",J1001" & w_div.ToString("d2") & "='" & rs("tb2_J0001").ToString().Replace("'", "''") & "'")
+                    strSQL += (",J1002" & w_div.ToString("d2") & "='" & rs("tb2_J0002").ToString().Replace("'", "''") & "'")
+                    strSQL += (",J1003" & w_div.ToString("d2") & "='" & rs("tb2_J0003").ToString().Replace("'", "''") & "'")
+                    strSQL += (",J1004" & w_div.ToString("d2") & "='" & rs("tb2_J0004").ToString().Replace("'", "''") & "'")
+                    strSQL += (",J1040" & w_div.ToString("d2") & "='" & rs("tb2_J0040").ToString().Replace("'", "''") & "'")
 
                     strSQL += (",J1041" & w_div.ToString("d2") & "=" & workJ0041)
                     strSQL += (",J1044" & w_div.ToString("d2") & "=" & workJ0044)

@@ -463,11 +463,11 @@ Partial Public Class ClsKousin
                     ' DIV 3 gives "03", so J0001 goes to J300103 and J0041 to J304103. If two work
                     ' rows share a DIV, the one read later overwrites the earlier one's values.
                     Dim inskbn As Integer = jiRd1("tb2_DIV")
-                    strUpd1 += ",J3001" & inskbn.ToString("d2") & "='" & jiRd1("tb2_J0001") & "'"
-                    strUpd1 += ",J3002" & inskbn.ToString("d2") & "='" & jiRd1("tb2_J0002") & "'"
-                    strUpd1 += ",J3003" & inskbn.ToString("d2") & "='" & jiRd1("tb2_J0003") & "'"
-                    strUpd1 += ",J3004" & inskbn.ToString("d2") & "='" & jiRd1("tb2_J0004") & "'"
-                    strUpd1 += ",J3040" & inskbn.ToString("d2") & "='" & jiRd1("tb2_J0040") & "'"
+                    strUpd1 += ",J3001" & inskbn.ToString("d2") & "='" & jiRd1("tb2_J0001").ToString().Replace("'", "''") & "'"
+                    strUpd1 += ",J3002" & inskbn.ToString("d2") & "='" & jiRd1("tb2_J0002").ToString().Replace("'", "''") & "'"
+                    strUpd1 += ",J3003" & inskbn.ToString("d2") & "='" & jiRd1("tb2_J0003").ToString().Replace("'", "''") & "'"
+                    strUpd1 += ",J3004" & inskbn.ToString("d2") & "='" & jiRd1("tb2_J0004").ToString().Replace("'", "''") & "'"
+                    strUpd1 += ",J3040" & inskbn.ToString("d2") & "='" & jiRd1("tb2_J0040").ToString().Replace("'", "''") & "'"
                     strUpd1 += ",J3041" & inskbn.ToString("d2") & "=" & H20510_馬単価
                     strUpd1 += ",J3044" & inskbn.ToString("d2") & "=" & H20510_馬件数
                     ' Amount = J0041 × rounded count, then rounded by cm.Round(…, 0, 1). For

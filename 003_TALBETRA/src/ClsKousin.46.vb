@@ -188,11 +188,11 @@ Partial Public Class ClsKousin
                     ' column slot. For example, DIV 12 gives i = 3, so values go to J200103,
                     ' J204503 and the other columns ending in 03.
                     i = dc("tb2_DIV") - 9
-                    strUpdate &= ",J2001" & i.ToString("d2") & "='" & dc("tb2_J0001") & "'"
-                    strUpdate &= ",J2002" & i.ToString("d2") & "='" & dc("tb2_J0002") & "'"
-                    strUpdate &= ",J2003" & i.ToString("d2") & "='" & dc("tb2_J0003") & "'"
-                    strUpdate &= ",J2004" & i.ToString("d2") & "='" & dc("tb2_J0004") & "'"
-                    strUpdate &= ",J2040" & i.ToString("d2") & "='" & dc("tb2_J0040") & "'"
+                    strUpdate &= ",J2001" & i.ToString("d2") & "='" & dc("tb2_J0001").ToString().Replace("'", "''") & "'"
+                    strUpdate &= ",J2002" & i.ToString("d2") & "='" & dc("tb2_J0002").ToString().Replace("'", "''") & "'"
+                    strUpdate &= ",J2003" & i.ToString("d2") & "='" & dc("tb2_J0003").ToString().Replace("'", "''") & "'"
+                    strUpdate &= ",J2004" & i.ToString("d2") & "='" & dc("tb2_J0004").ToString().Replace("'", "''") & "'"
+                    strUpdate &= ",J2040" & i.ToString("d2") & "='" & dc("tb2_J0040").ToString().Replace("'", "''") & "'"
                     strUpdate &= ",J2041" & i.ToString("d2") & "=" & t
                     strUpdate &= ",J2044" & i.ToString("d2") & "=" & K
                     ' Each amount is its base times K, passed to cm.Round with 0 places. For

@@ -194,11 +194,11 @@ Partial Public Class ClsKousin
                     ' insurer all update the same JISY07011 row in different columns, and two rows
                     ' with the same DIV overwrite each other, with the later update winning.
                     Dim wdiv = CInt(dr("tb2_DIV"))
-                    ss += ",J1001" & wdiv.ToString("d2") & "='" & dr("tb2_J0001") & "'"
-                    ss += ",J1002" & wdiv.ToString("d2") & "='" & dr("tb2_J0002") & "'"
-                    ss += ",J1003" & wdiv.ToString("d2") & "='" & dr("tb2_J0003") & "'"
-                    ss += ",J1004" & wdiv.ToString("d2") & "='" & dr("tb2_J0004") & "'"
-                    ss += ",J1040" & wdiv.ToString("d2") & "='" & dr("tb2_J0040") & "'"
+                    ss += ",J1001" & wdiv.ToString("d2") & "='" & dr("tb2_J0001").ToString().Replace("'", "''") & "'"
+                    ss += ",J1002" & wdiv.ToString("d2") & "='" & dr("tb2_J0002").ToString().Replace("'", "''") & "'"
+                    ss += ",J1003" & wdiv.ToString("d2") & "='" & dr("tb2_J0003").ToString().Replace("'", "''") & "'"
+                    ss += ",J1004" & wdiv.ToString("d2") & "='" & dr("tb2_J0004").ToString().Replace("'", "''") & "'"
+                    ss += ",J1040" & wdiv.ToString("d2") & "='" & dr("tb2_J0040").ToString().Replace("'", "''") & "'"
                     ss += ",J1041" & wdiv.ToString("d2") & "=" & dJ0041
                     ss += ",J1044" & wdiv.ToString("d2") & "=" & dJ0044
                     ' Worked example: J0041 = 1200 and a rounded J0044 of 0.1234 give 148.08,

@@ -161,11 +161,11 @@ Partial Public Class ClsKousin
                     Dim wDiv As Integer = odbcDR("tb2_DIV")
                     ' The two-digit suffix comes from the work row's DIV. For example, DIV 3
                     ' writes J400103, J400203 and so on.
-                    sql += ",J4001" & wDiv.ToString("d2") & "='" & odbcDR("tb2_J0001") & "'"
-                    sql += ",J4002" & wDiv.ToString("d2") & "='" & odbcDR("tb2_J0002") & "'"
-                    sql += ",J4003" & wDiv.ToString("d2") & "='" & odbcDR("tb2_J0003") & "'"
-                    sql += ",J4004" & wDiv.ToString("d2") & "='" & odbcDR("tb2_J0004") & "'"
-                    sql += ",J4040" & wDiv.ToString("d2") & "='" & odbcDR("tb2_J0040") & "'"
+                    sql += ",J4001" & wDiv.ToString("d2") & "='" & odbcDR("tb2_J0001").ToString().Replace("'", "''") & "'"
+                    sql += ",J4002" & wDiv.ToString("d2") & "='" & odbcDR("tb2_J0002").ToString().Replace("'", "''") & "'"
+                    sql += ",J4003" & wDiv.ToString("d2") & "='" & odbcDR("tb2_J0003").ToString().Replace("'", "''") & "'"
+                    sql += ",J4004" & wDiv.ToString("d2") & "='" & odbcDR("tb2_J0004").ToString().Replace("'", "''") & "'"
+                    sql += ",J4040" & wDiv.ToString("d2") & "='" & odbcDR("tb2_J0040").ToString().Replace("'", "''") & "'"
                     sql += ",J4041" & wDiv.ToString("d2") & "=" & wJ0041
                     sql += ",J4044" & wDiv.ToString("d2") & "=" & wJ0044
                     ' The product uses the already rounded rate, so the stored product agrees with

@@ -185,11 +185,11 @@ Partial Public Class ClsKousin
                     ' minus 9 formatted as two digits, so DIV 13 gives 4, written as "04", and
                     ' fills J200104, J200204 and so on, while DIV 10 fills the 01 columns.
                     Dim nwcol As Integer = dr("tb2_DIV") - 9
-                    uSQL = uSQL & ",J2001" & nwcol.ToString("d2") & "='" & dr("tb2_J0001") & "'"
-                    uSQL = uSQL & ",J2002" & nwcol.ToString("d2") & "='" & dr("tb2_J0002") & "'"
-                    uSQL = uSQL & ",J2003" & nwcol.ToString("d2") & "='" & dr("tb2_J0003") & "'"
-                    uSQL = uSQL & ",J2004" & nwcol.ToString("d2") & "='" & dr("tb2_J0004") & "'"
-                    uSQL = uSQL & ",J2040" & nwcol.ToString("d2") & "='" & dr("tb2_J0040") & "'"
+                    uSQL = uSQL & ",J2001" & nwcol.ToString("d2") & "='" & dr("tb2_J0001").ToString().Replace("'", "''") & "'"
+                    uSQL = uSQL & ",J2002" & nwcol.ToString("d2") & "='" & dr("tb2_J0002").ToString().Replace("'", "''") & "'"
+                    uSQL = uSQL & ",J2003" & nwcol.ToString("d2") & "='" & dr("tb2_J0003").ToString().Replace("'", "''") & "'"
+                    uSQL = uSQL & ",J2004" & nwcol.ToString("d2") & "='" & dr("tb2_J0004").ToString().Replace("'", "''") & "'"
+                    uSQL = uSQL & ",J2040" & nwcol.ToString("d2") & "='" & dr("tb2_J0040").ToString().Replace("'", "''") & "'"
                     uSQL = uSQL & ",J2041" & nwcol.ToString("d2") & "=" & J0041
 
                     uSQL = uSQL & ",J2044" & nwcol.ToString("d2") & "=" & J0044

@@ -401,11 +401,11 @@ Partial Public Class ClsKousin
                     ' share a DIV, the slot keeps whichever row is read last, as the query has no
                     ' ORDER BY.
                     Dim int_DIV As Integer = yDw("tb2_DIV")
-                    strINSERT += ",J2001" & int_DIV.ToString("d2") & "='" & yDw("tb2_J0001") & "'"
-                    strINSERT += ",J2002" & int_DIV.ToString("d2") & "='" & yDw("tb2_J0002") & "'"
-                    strINSERT += ",J2003" & int_DIV.ToString("d2") & "='" & yDw("tb2_J0003") & "'"
-                    strINSERT += ",J2004" & int_DIV.ToString("d2") & "='" & yDw("tb2_J0004") & "'"
-                    strINSERT += ",J2040" & int_DIV.ToString("d2") & "='" & yDw("tb2_J0040") & "'"
+                    strINSERT += ",J2001" & int_DIV.ToString("d2") & "='" & yDw("tb2_J0001").ToString().Replace("'", "''") & "'"
+                    strINSERT += ",J2002" & int_DIV.ToString("d2") & "='" & yDw("tb2_J0002").ToString().Replace("'", "''") & "'"
+                    strINSERT += ",J2003" & int_DIV.ToString("d2") & "='" & yDw("tb2_J0003").ToString().Replace("'", "''") & "'"
+                    strINSERT += ",J2004" & int_DIV.ToString("d2") & "='" & yDw("tb2_J0004").ToString().Replace("'", "''") & "'"
+                    strINSERT += ",J2040" & int_DIV.ToString("d2") & "='" & yDw("tb2_J0040").ToString().Replace("'", "''") & "'"
                     strINSERT += ",J2041" & int_DIV.ToString("d2") & "=" & i_J0041
                     strINSERT += ",J2044" & int_DIV.ToString("d2") & "=" & i_J0044
                     ' The amount multiplies J0041 by the already rounded rate, not the raw J0044,
