@@ -84,8 +84,7 @@ Partial Public Class ClsKousin
                     strINSSQL &= " values("
                     strINSSQL += " '" + SqlTextStrict(dataReader.Item("tb1_NENDO")) + "'"
                     ' Only TUKI maps DBNull to SQL null. The other text columns pass through
-                    ' SqlTextStrict, where CStr of DBNull throws, and that ends the loop through the
-                    ' Catch.
+                    ' SqlTextStrict, which turns DBNull into an empty string.
                     strINSSQL += "," + If(IsDBNull(dataReader.Item("tb1_TUKI")), "null", "'" & SqlTextStrict(dataReader.Item("tb1_TUKI")) & "'")
                     strINSSQL &= "," & dataReader.Item("tb1_TCD").ToString
                     strINSSQL &= "," & dataReader.Item("tb1_HCD").ToString
@@ -132,10 +131,10 @@ Partial Public Class ClsKousin
 
     ''' <summary>
     ''' Doubles each single quote so the value stays inside one quoted SQL literal, for example
-    ''' O'Neil becomes O''Neil. A DBNull value throws instead of returning text.
+    ''' O'Neil becomes O''Neil. A DBNull value gives an empty string.
     ''' </summary>
     Private Function SqlTextStrict(ByVal value As Object) As String
-        Return CStr(value).Replace("'", "''")
+        Return Convert.ToString(value).Replace("'", "''")
     End Function
 
     ''' <summary>

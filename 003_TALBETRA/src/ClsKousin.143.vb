@@ -345,8 +345,8 @@ Partial Public Class ClsKousin
                     w_SQL2 = "UPDATE JISY07002B SET "
                     ' The DIV value is written as two digits to pick the target columns. DIV 3
                     ' writes J400103, J400203, J400303, J400403 and J404003, then J404103, J404403
-                    ' and J404503. Text values pass through QuoteTextStrict; a database null there makes
-                    ' CStr throw, and the whole call fails.
+                    ' and J404503. Text values pass through QuoteTextStrict; a database null there gives
+                    ' an empty string.
                     w_SQL2 += " J4001" & w_buf.ToString("d2") & "='" + QuoteTextStrict(dtA.Item("tb2_J0001")) + "'"
                     w_SQL2 += ",J4002" & w_buf.ToString("d2") & "='" + QuoteTextStrict(dtA.Item("tb2_J0002")) + "'"
                     w_SQL2 += ",J4003" & w_buf.ToString("d2") & "='" + QuoteTextStrict(dtA.Item("tb2_J0003")) + "'"
@@ -385,10 +385,10 @@ Partial Public Class ClsKousin
 
     ''' <summary>
     ''' Doubles each apostrophe so the value can sit inside a quoted SQL literal: O'B becomes O''B.
-    ''' A database null makes CStr throw.
+    ''' A database null gives an empty string.
     ''' </summary>
     Private Function QuoteTextStrict(ByVal value As Object) As String
-        Return CStr(value).Replace("'", "''")
+        Return Convert.ToString(value).Replace("'", "''")
     End Function
 
 End Class
