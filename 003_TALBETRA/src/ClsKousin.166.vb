@@ -63,7 +63,7 @@ Partial Public Class ClsKousin
                     Dim dec割増3 As Decimal = dbReader("tb1_J0015")
                     Dim dec割増4 As Decimal = dbReader("tb1_J0016")
                     Dim decTemp10 As Decimal = Refer2("基礎率", "率", "年度 = '" & dateNendo & "' And 区分コード = 09", "")
-                    Dim decTemp4 As Decimal = Refer2("附表事業名", "調整率", "NENDO = '" & dateNendo & "' And 区分 = 2 And CD = '" & fuhyo事業名CD13 & "'", "") '調整率
+                    Dim decTemp4 As Decimal = Refer2("附表事業名", "調整率", "NENDO = '" & dateNendo & "' And 区分 = 2 And CD = '" & fuhyo事業名CD13.Replace("'", "''") & "'", "") '調整率
                     ' Net amount times the adjustment rate, rounded to whole units. (1000 - 200) *
                     ' 0.9 = 720.
                     Dim decTemp8 As Decimal = CDec(String.Format("{0:###,###,###,##0}", cm.Round((dec項目別集計額7 - dec控除額3) * decTemp4, 0, 1)))
@@ -84,7 +84,7 @@ Partial Public Class ClsKousin
                     Dim chk As Decimal = If(dbReader("tb1_DIV") >= 1 And dbReader("tb1_DIV") <= 9, dateHBTemp3, If(dbReader("tb1_DIV") >= 10 And dbReader("tb1_DIV") <= 18, decTemp11, decHBTemp4))
 
                     strUpdSQL = "UPDATE JISY08F21D SET "
-                    strUpdSQL += " J0001 =  " & "'" & fuhyo事業名CD13 & "'"
+                    strUpdSQL += " J0001 =  " & "'" & fuhyo事業名CD13.Replace("'", "''") & "'"
 
                     If fuhyo事業名CD13 = "" Then
                         strUpdSQL += ",J0002 =  " & "''"
@@ -93,12 +93,12 @@ Partial Public Class ClsKousin
                     Else
                         ' A non-empty code must have at least 6 characters, or Substring throws
                         ' and the loop stops.
-                        strUpdSQL += ",J0002 =  " & "'" & fuhyo事業名CD13.Substring(0, 2) & "'"
-                        strUpdSQL += ",J0003 =  " & "'" & fuhyo事業名CD13.Substring(2, 2) & "'"
-                        strUpdSQL += ",J0004 =  " & "'" & fuhyo事業名CD13.Substring(4, 2) & "'"
+                        strUpdSQL += ",J0002 =  " & "'" & fuhyo事業名CD13.Substring(0, 2).Replace("'", "''") & "'"
+                        strUpdSQL += ",J0003 =  " & "'" & fuhyo事業名CD13.Substring(2, 2).Replace("'", "''") & "'"
+                        strUpdSQL += ",J0004 =  " & "'" & fuhyo事業名CD13.Substring(4, 2).Replace("'", "''") & "'"
                     End If
 
-                    strUpdSQL += ",J0010 =  " & "'" & Refer("附表事業名", "中名称", "NENDO = '" & dateNendo & "' And 区分 = 2 And CD = '" & fuhyo事業名CD13 & "'", "") & "'"
+                    strUpdSQL += ",J0010 =  " & "'" & Refer("附表事業名", "中名称", "NENDO = '" & dateNendo & "' And 区分 = 2 And CD = '" & fuhyo事業名CD13.Replace("'", "''") & "'", "").Replace("'", "''") & "'"
                     ' J0013 is the total less asset, deduction and J0015.
                     strUpdSQL += ",J0013 =  " & (dec項目別集計額7 - dec資産 - dec控除額3 - dec割増3)
                     strUpdSQL += ",J0017 =  " & decTemp4

@@ -85,11 +85,11 @@ Partial Public Class ClsKousin
                     sql_upd = "UPDATE JISY08F21E SET "
                     ' J0001–J0010 are copied from the JISY08F21C row with the same NENDO, TCD, HCD
                     ' and DIV.
-                    sql_upd += " J0001 =  '" & Refer("JISY08F21C", "J0001", "NENDO = '" & dr("tb1_NENDO") & "'" & " And " & "TCD" & " = " & dr("tb1_TCD") & " And " & "HCD" & " = " & dr("tb1_HCD") & " And " & "DIV" & " = " & dr("tb1_DIV"), "") & "'"
-                    sql_upd += ",J0002 =  '" & Refer("JISY08F21C", "J0002", "NENDO = '" & dr("tb1_NENDO") & "'" & " And " & "TCD" & " = " & dr("tb1_TCD") & " And " & "HCD" & " = " & dr("tb1_HCD") & " And " & "DIV" & " = " & dr("tb1_DIV"), "") & "'"
-                    sql_upd += ",J0003 =  '" & Refer("JISY08F21C", "J0003", "NENDO = '" & dr("tb1_NENDO") & "'" & " And " & "TCD" & " = " & dr("tb1_TCD") & " And " & "HCD" & " = " & dr("tb1_HCD") & " And " & "DIV" & " = " & dr("tb1_DIV"), "") & "'"
-                    sql_upd += ",J0004 =  '" & Refer("JISY08F21C", "J0004", "NENDO = '" & dr("tb1_NENDO") & "'" & " And " & "TCD" & " = " & dr("tb1_TCD") & " And " & "HCD" & " = " & dr("tb1_HCD") & " And " & "DIV" & " = " & dr("tb1_DIV"), "") & "'"
-                    sql_upd += ",J0010 =  '" & Refer("JISY08F21C", "J0010", "NENDO = '" & dr("tb1_NENDO") & "'" & " And " & "TCD" & " = " & dr("tb1_TCD") & " And " & "HCD" & " = " & dr("tb1_HCD") & " And " & "DIV" & " = " & dr("tb1_DIV"), "") & "'"
+                    sql_upd += " J0001 =  '" & Replace(Refer("JISY08F21C", "J0001", "NENDO = '" & dr("tb1_NENDO") & "'" & " And " & "TCD" & " = " & dr("tb1_TCD") & " And " & "HCD" & " = " & dr("tb1_HCD") & " And " & "DIV" & " = " & dr("tb1_DIV"), ""), "'", "''") & "'"
+                    sql_upd += ",J0002 =  '" & Replace(Refer("JISY08F21C", "J0002", "NENDO = '" & dr("tb1_NENDO") & "'" & " And " & "TCD" & " = " & dr("tb1_TCD") & " And " & "HCD" & " = " & dr("tb1_HCD") & " And " & "DIV" & " = " & dr("tb1_DIV"), ""), "'", "''") & "'"
+                    sql_upd += ",J0003 =  '" & Replace(Refer("JISY08F21C", "J0003", "NENDO = '" & dr("tb1_NENDO") & "'" & " And " & "TCD" & " = " & dr("tb1_TCD") & " And " & "HCD" & " = " & dr("tb1_HCD") & " And " & "DIV" & " = " & dr("tb1_DIV"), ""), "'", "''") & "'"
+                    sql_upd += ",J0004 =  '" & Replace(Refer("JISY08F21C", "J0004", "NENDO = '" & dr("tb1_NENDO") & "'" & " And " & "TCD" & " = " & dr("tb1_TCD") & " And " & "HCD" & " = " & dr("tb1_HCD") & " And " & "DIV" & " = " & dr("tb1_DIV"), ""), "'", "''") & "'"
+                    sql_upd += ",J0010 =  '" & Replace(Refer("JISY08F21C", "J0010", "NENDO = '" & dr("tb1_NENDO") & "'" & " And " & "TCD" & " = " & dr("tb1_TCD") & " And " & "HCD" & " = " & dr("tb1_HCD") & " And " & "DIV" & " = " & dr("tb1_DIV"), ""), "'", "''") & "'"
                     ' & binds looser than -, so the subtraction is done before the result is
                     ' appended to the text.
                     sql_upd += ",J0013 =  " & J0011 - J0012 - J0014 - J0015 '本人標準報酬総額

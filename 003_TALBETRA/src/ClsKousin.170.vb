@@ -113,12 +113,12 @@ Partial Public Class ClsKousin
                     wSQL = "UPDATE JISY08F21A SET "
                     ' J0001–J0010 are copied from the JISY08F21C row with the same NENDO, TCD, HCD
                     ' and DIV.
-                    wSQL = wSQL & " J0001 =  '" & Refer("JISY08F21C", "J0001", "NENDO = '" & rs("tb1_NENDO") & "'" & " And " & "TCD" & " = " & rs("tb1_TCD") & " And " & "HCD" & " = " & rs("tb1_HCD") & " And " & "DIV" & " = " & rs("tb1_DIV"), "") & "'"
-                    wSQL = wSQL & ",J0002 =  '" & Refer("JISY08F21C", "J0002", "NENDO = '" & rs("tb1_NENDO") & "'" & " And " & "TCD" & " = " & rs("tb1_TCD") & " And " & "HCD" & " = " & rs("tb1_HCD") & " And " & "DIV" & " = " & rs("tb1_DIV"), "") & "'"
-                    wSQL = wSQL & ",J0003 =  '" & Refer("JISY08F21C", "J0003", "NENDO = '" & rs("tb1_NENDO") & "'" & " And " & "TCD" & " = " & rs("tb1_TCD") & " And " & "HCD" & " = " & rs("tb1_HCD") & " And " & "DIV" & " = " & rs("tb1_DIV"), "") & "'" '日数
-                    wSQL = wSQL & ",J0004 =  '" & Refer("JISY08F21C", "J0004", "NENDO = '" & rs("tb1_NENDO") & "'" & " And " & "TCD" & " = " & rs("tb1_TCD") & " And " & "HCD" & " = " & rs("tb1_HCD") & " And " & "DIV" & " = " & rs("tb1_DIV"), "") & "'"
+                    wSQL = wSQL & " J0001 =  '" & Replace(Refer("JISY08F21C", "J0001", "NENDO = '" & rs("tb1_NENDO") & "'" & " And " & "TCD" & " = " & rs("tb1_TCD") & " And " & "HCD" & " = " & rs("tb1_HCD") & " And " & "DIV" & " = " & rs("tb1_DIV"), ""), "'", "''") & "'"
+                    wSQL = wSQL & ",J0002 =  '" & Replace(Refer("JISY08F21C", "J0002", "NENDO = '" & rs("tb1_NENDO") & "'" & " And " & "TCD" & " = " & rs("tb1_TCD") & " And " & "HCD" & " = " & rs("tb1_HCD") & " And " & "DIV" & " = " & rs("tb1_DIV"), ""), "'", "''") & "'"
+                    wSQL = wSQL & ",J0003 =  '" & Replace(Refer("JISY08F21C", "J0003", "NENDO = '" & rs("tb1_NENDO") & "'" & " And " & "TCD" & " = " & rs("tb1_TCD") & " And " & "HCD" & " = " & rs("tb1_HCD") & " And " & "DIV" & " = " & rs("tb1_DIV"), ""), "'", "''") & "'" '日数
+                    wSQL = wSQL & ",J0004 =  '" & Replace(Refer("JISY08F21C", "J0004", "NENDO = '" & rs("tb1_NENDO") & "'" & " And " & "TCD" & " = " & rs("tb1_TCD") & " And " & "HCD" & " = " & rs("tb1_HCD") & " And " & "DIV" & " = " & rs("tb1_DIV"), ""), "'", "''") & "'"
 
-                    wSQL = wSQL & ",J0010 =  '" & Refer("JISY08F21C", "J0010", "NENDO = '" & rs("tb1_NENDO") & "'" & " And " & "TCD" & " = " & rs("tb1_TCD") & " And " & "HCD" & " = " & rs("tb1_HCD") & " And " & "DIV" & " = " & rs("tb1_DIV"), "") & "'"
+                    wSQL = wSQL & ",J0010 =  '" & Replace(Refer("JISY08F21C", "J0010", "NENDO = '" & rs("tb1_NENDO") & "'" & " And " & "TCD" & " = " & rs("tb1_TCD") & " And " & "HCD" & " = " & rs("tb1_HCD") & " And " & "DIV" & " = " & rs("tb1_DIV"), ""), "'", "''") & "'"
                     ' J0013 is set to 計 minus 療養の給付, 一部負担金 and 拠出金.
                     wSQL = wSQL & ",J0013 =  " & (計算1 - 計算2 - 計算3 - 計算4)
                     wSQL = wSQL & ",J0017 =  " & w_割合

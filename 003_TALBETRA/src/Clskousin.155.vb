@@ -194,31 +194,31 @@ Partial Public Class ClsKousin
                     upSQL = "UPDATE JISY08F11C SET "
                     ' J0001 to J0004 and J0010 are copied as quoted text from the matching
                     ' JISY08F121 row, with one lookup per column.
-                    upSQL = upSQL & " J0001 = " & " '" & wHCD & "'"
+                    upSQL = upSQL & " J0001 = " & " '" & Replace(wHCD, "'", "''") & "'"
 
                     '調整対象被保険者数 (3)
-                    upSQL = upSQL & ",J0002 = " & " '" & Refer("JISY08F121", "J0002", "NENDO = '" & rs1("tb1_NENDO") & "'" _
+                    upSQL = upSQL & ",J0002 = " & " '" & Replace(Refer("JISY08F121", "J0002", "NENDO = '" & rs1("tb1_NENDO") & "'" _
                                        & " And " & "TCD" & " = " & rs1("tb1_TCD") _
                                        & " And " & "HCD" & " = " & rs1("tb1_HCD") _
-                                       & " And " & "DIV" & " = " & rs1("tb1_DIV"), "") & "'"
+                                       & " And " & "DIV" & " = " & rs1("tb1_DIV"), ""), "'", "''") & "'"
 
                     '未同意者 (4)
-                    upSQL = upSQL & ",J0003 = " & " '" & Refer("JISY08F121", "J0003", "NENDO = '" & rs1("tb1_NENDO") & "'" _
+                    upSQL = upSQL & ",J0003 = " & " '" & Replace(Refer("JISY08F121", "J0003", "NENDO = '" & rs1("tb1_NENDO") & "'" _
                                        & " And " & "TCD" & " = " & rs1("tb1_TCD") _
                                        & " And " & "HCD" & " = " & rs1("tb1_HCD") _
-                                       & " And " & "DIV" & " = " & rs1("tb1_DIV"), "") & "'"
+                                       & " And " & "DIV" & " = " & rs1("tb1_DIV"), ""), "'", "''") & "'"
 
                     '調整後被保険者数 (5)
-                    upSQL = upSQL & ",J0004 = " & " '" & Refer("JISY08F121", "J0004", "NENDO = '" & rs1("tb1_NENDO") & "'" _
+                    upSQL = upSQL & ",J0004 = " & " '" & Replace(Refer("JISY08F121", "J0004", "NENDO = '" & rs1("tb1_NENDO") & "'" _
                                        & " And " & "TCD" & " = " & rs1("tb1_TCD") _
                                        & " And " & "HCD" & " = " & rs1("tb1_HCD") _
-                                       & " And " & "DIV" & " = " & rs1("tb1_DIV"), "") & "'"
+                                       & " And " & "DIV" & " = " & rs1("tb1_DIV"), ""), "'", "''") & "'"
 
                     '保険料相当額 (9)
-                    upSQL = upSQL & ",J0010 = " & " '" & Refer("JISY08F121", "J0010", "NENDO = '" & rs1("tb1_NENDO") & "'" _
+                    upSQL = upSQL & ",J0010 = " & " '" & Replace(Refer("JISY08F121", "J0010", "NENDO = '" & rs1("tb1_NENDO") & "'" _
                                        & " And " & "TCD" & " = " & rs1("tb1_TCD") _
                                        & " And " & "HCD" & " = " & rs1("tb1_HCD") _
-                                       & " And " & "DIV" & " = " & rs1("tb1_DIV"), "") & "'"
+                                       & " And " & "DIV" & " = " & rs1("tb1_DIV"), ""), "'", "''") & "'"
 
                     'A - (B + C + D + E)  (13)
                     upSQL = upSQL & ",J0013 = " & " " & (wJ0011 - wJ0012 - wJ0014 - wJ0015) & ""
