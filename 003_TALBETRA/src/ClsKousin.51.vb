@@ -204,6 +204,10 @@ Partial Public Class ClsKousin
                     ' Worked example: J0041 = 1200 and a rounded J0044 of 0.1234 give 148.08,
                     ' which then passes through the second cm.Round call before it is written.
                     ss += ",J1045" & wdiv.ToString("d2") & "=" & cm.Round(dJ0041 * dJ0044, 0, 1)
+                    ss += ",J1341" & wdiv.ToString("d2") & "=" & dJ0341
+                    ss += ",J1345" & wdiv.ToString("d2") & "=" & cm.Round(dJ0341 * dJ0044, 0, 1)
+                    ss += ",J1641" & wdiv.ToString("d2") & "=" & dJ0641
+                    ss += ",J1645" & wdiv.ToString("d2") & "=" & cm.Round(dJ0641 * dJ0044, 0, 1)
 
                     ss += " where PKSEQ = " & dr("tb1_PKSEQ") & ";"
 

@@ -193,6 +193,10 @@ Partial Public Class ClsKousin
                     ' The product uses J0044 after its rounding above, not the raw value, so the
                     ' stored J2045 matches the stored J2041 times J2044.
                     SQLtxt2 &= ",J2045" & i.ToString("d2") & "=" & cm.Round(J0041 * J0044, 0, 1)
+                    SQLtxt2 &= ",J2341" & i.ToString("d2") & "=" & J0341
+                    SQLtxt2 &= ",J2345" & i.ToString("d2") & "=" & cm.Round(J0341 * J0044, 0, 1)
+                    SQLtxt2 &= ",J2641" & i.ToString("d2") & "=" & J0641
+                    SQLtxt2 &= ",J2645" & i.ToString("d2") & "=" & cm.Round(J0641 * J0044, 0, 1)
 
                     ' One UPDATE per joined pair. Work rows with different DIV fill different
                     ' columns of the same PKSEQ row. If two work rows share a DIV, the one read

@@ -197,6 +197,10 @@ Partial Public Class ClsKousin
                     ' digits; for example J0041 = 12 and J0044 = 1.2345 give 14.814 before that
                     ' rounding.
                     uSQL = uSQL & ",J2045" & nwcol.ToString("d2") & "=" & cm.Round(J0041 * J0044, 0, 1)
+                    uSQL = uSQL & ",J2341" & nwcol.ToString("d2") & "=" & J0341
+                    uSQL = uSQL & ",J2345" & nwcol.ToString("d2") & "=" & cm.Round(J0341 * J0044, 0, 1)
+                    uSQL = uSQL & ",J2641" & nwcol.ToString("d2") & "=" & J0641
+                    uSQL = uSQL & ",J2645" & nwcol.ToString("d2") & "=" & cm.Round(J0641 * J0044, 0, 1)
                     uSQL = uSQL & " where PKSEQ = " & dr("tb1_PKSEQ") & ";"
                     db.ExecuteSql(uSQL)
                 End While

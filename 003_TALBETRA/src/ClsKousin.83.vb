@@ -172,6 +172,10 @@ Partial Public Class ClsKousin
                     ' through cm.Round. For example, J0041 = 1200 and J0044 = 0.25 give 300 before
                     ' rounding.
                     up_sql = up_sql & ",J3045" & div.ToString("d2") & "=" & cm.Round(J0041 * J0044, 0, 1)
+                    up_sql = up_sql & ",J3341" & div.ToString("d2") & "=" & J0341
+                    up_sql = up_sql & ",J3345" & div.ToString("d2") & "=" & cm.Round(J0341 * J0044, 0, 1)
+                    up_sql = up_sql & ",J3641" & div.ToString("d2") & "=" & J0641
+                    up_sql = up_sql & ",J3645" & div.ToString("d2") & "=" & cm.Round(J0641 * J0044, 0, 1)
                     up_sql = up_sql & " where PKSEQ = " & rd("tb1_PKSEQ") & ";"
 
                     db.ExecuteSql(up_sql)
