@@ -75,6 +75,71 @@ Public Class ClassRuleTests
         Assert.Equal(5D, CDec(TestDb.Value("SELECT J304101 FROM JISY07032 WHERE TCD = 60 AND HCD = 601")))
     End Sub
 
+    ''' <summary>ClsKousin.J060114更43：ワーク JISY07WK の引用符を含む事業名（J0040）と J0341・J0641 も JISY07012 の DIV 12 行に写る。県 64 の保険者 641</summary>
+    <Fact>
+    Public Sub 更新_ワークの引用符とJ0341J0641を写す()
+        TestDb.Exec("DELETE FROM JISY07WK WHERE TCD = 64")
+        TestDb.Exec("DELETE FROM JISY07012 WHERE TCD = 64")
+        TestDb.Exec("INSERT INTO JISY07012 (NENDO, TCD, HCD, DIV) VALUES ('2024/04/01', 64, 641, 12)")
+        TestDb.Exec("INSERT INTO JISY07WK (NENDO, TCD, HCD, DIV, J0001, J0040, J0041, J0044, J0341, J0641) VALUES ('2024/04/01', 64, 641, 1, '01', ?, 10, 2, 7, 9)", "O'Brien")
+        Dim kou As New TALBETRA.ClsKousin
+        kou.Open()
+        Try
+            kou.gﾈﾝﾄﾞ = 年度
+            kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = 64
+            kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = 641
+            kou.J060114更43(0)
+        Finally
+            kou.Close()
+        End Try
+        Assert.Equal("O'Brien", TestDb.Value("SELECT J404001 FROM JISY07012 WHERE TCD = 64 AND HCD = 641"))
+        Assert.Equal(7D, CDec(TestDb.Value("SELECT J434101 FROM JISY07012 WHERE TCD = 64 AND HCD = 641")))
+        Assert.Equal(14D, CDec(TestDb.Value("SELECT J434501 FROM JISY07012 WHERE TCD = 64 AND HCD = 641")))
+        Assert.Equal(9D, CDec(TestDb.Value("SELECT J464101 FROM JISY07012 WHERE TCD = 64 AND HCD = 641")))
+    End Sub
+
+    ''' <summary>ClsKousin.J06003更13：ワーク JISY07WK の引用符を含む事業名（J0040）も SQL を壊さず JISY07001 の DIV 02 行に写る。県 64 の保険者 642</summary>
+    <Fact>
+    Public Sub 更新_引用符を含む事業名をJISY07001に写す()
+        TestDb.Exec("DELETE FROM JISY07WK WHERE TCD = 64")
+        TestDb.Exec("DELETE FROM JISY07001 WHERE TCD = 64")
+        TestDb.Exec("INSERT INTO JISY07001 (NENDO, TCD, HCD, DIV) VALUES ('2024/04/01', 64, 642, 2)")
+        TestDb.Exec("INSERT INTO JISY07WK (NENDO, TCD, HCD, DIV, J0001, J0040, J0041, J0044) VALUES ('2024/04/01', 64, 642, 1, '01', ?, 5, 2)", "O'Brien")
+        Dim kou As New TALBETRA.ClsKousin
+        kou.Open()
+        Try
+            kou.gﾈﾝﾄﾞ = 年度
+            kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = 64
+            kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = 642
+            kou.J06003更13(0)
+        Finally
+            kou.Close()
+        End Try
+        Assert.Equal("O'Brien", TestDb.Value("SELECT J104001 FROM JISY07001 WHERE TCD = 64 AND HCD = 642"))
+        Assert.Equal(10D, CDec(TestDb.Value("SELECT J104501 FROM JISY07001 WHERE TCD = 64 AND HCD = 642")))
+    End Sub
+
+    ''' <summary>ClsKousin.J06004更33：ワーク JISY07WK の文字列項目が NULL でも止まらず、空文字として JISY07002 の DIV 03 行に写る。県 64 の保険者 643</summary>
+    <Fact>
+    Public Sub 更新_ワークのNULL文字列は空で写す()
+        TestDb.Exec("DELETE FROM JISY07WK WHERE TCD = 64")
+        TestDb.Exec("DELETE FROM JISY07002 WHERE TCD = 64")
+        TestDb.Exec("INSERT INTO JISY07002 (NENDO, TCD, HCD, DIV) VALUES ('2024/04/01', 64, 643, 3)")
+        TestDb.Exec("INSERT INTO JISY07WK (NENDO, TCD, HCD, DIV, J0001, J0040, J0041, J0044) VALUES ('2024/04/01', 64, 643, 1, NULL, 'A', 5, 2)")
+        Dim kou As New TALBETRA.ClsKousin
+        kou.Open()
+        Try
+            kou.gﾈﾝﾄﾞ = 年度
+            kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = 64
+            kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = 643
+            kou.J06004更33(0)
+        Finally
+            kou.Close()
+        End Try
+        Assert.Equal("", TestDb.Value("SELECT J300101 FROM JISY07002 WHERE TCD = 64 AND HCD = 643"))
+        Assert.Equal(5D, CDec(TestDb.Value("SELECT J304101 FROM JISY07002 WHERE TCD = 64 AND HCD = 643")))
+    End Sub
+
     ''' <summary>ClsSumm.J09001公集1（JSUMM）：報告マスタ.J_ADD = 1 の二つの保険者の様式９を県計（HCD 999）に足す</summary>
     <Fact>
     Public Sub 県計_二つの保険者を足す()
