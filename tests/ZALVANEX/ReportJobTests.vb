@@ -119,13 +119,16 @@ Public Class ZalvanexReportJobTests
         w.Post("Button3")
         Assert.Contains("三重テスト", w.Html)                                '保存して CSV選択画面 へ（Server.Transfer）
         Dim seq As String = Value("SELECT SEQ FROM CSV_TBLNM WHERE TITLE = '三重テスト'").ToString
+        '作成日（CDATE）の列も日付で書く
+        Exec("INSERT INTO CSV_TBLITEM (KIND, SEQ, ITM_NO, TBL_NM, ITM_NM, ITM_DSP, USE, SEL, SRT, DSEQ, ISRT) SELECT KIND, SEQ, 2, 'getub0', 'cdate', 'CDATE', 1, 1, 2, 2, 2 FROM CSV_TBLNM WHERE TITLE = '三重テスト'")
+        Exec("UPDATE GETUB0 SET CDATE = '2024/06/10' WHERE TCD = 24")
         w.Post("出力開始", New Dictionary(Of String, String) From {{"設定名", seq}, {"SEQ", seq}})
         Tick(w)
         Assert.Equal("CSVダウン", w.Value("処理"))
         w.Post("Button3")
         Dim csv As String = Text.Encoding.GetEncoding(932).GetString(w.Bytes)
         Assert.Contains(StrConv("G0B023", VbStrConv.Wide) & "　:テーブル1.①上期決算事業年度始期", csv)
-        Assert.Contains("2024/01/01,2024/05/01,""24"",""241"",""三重テスト市"",2411", csv)
+        Assert.Contains("2024/01/01,2024/06/10,2024/05/01,""24"",""241"",""三重テスト市"",2411", csv)
     End Sub
 
     ''' <summary>CSV選択画面：項目が１頁（88 項目）に収まる設定で次頁を押しても頁は進まず、同じ項目を２頁目として出さない</summary>
