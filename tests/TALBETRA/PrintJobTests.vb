@@ -248,4 +248,29 @@ Public Class PrintRuleTests
         Assert.Equal(0D, CDec(TestDb.Value("SELECT J101102 FROM JISYFINP1 WHERE TCD = 34 AND HCD = 141")))
     End Sub
 
+    ''' <summary>様式７－３（６）附表：事業名にアポストロフィのある行（FS7 → JISYFINP3）と金額が空の行（FS8 → JISYFINP4）も印刷ワークに写る</summary>
+    <Fact>
+    Public Sub J07036FS_アポストロフィの事業名と空の金額()
+        Dim nendo As New Date(2022, 1, 1)
+        TestDb.Exec("DELETE FROM JISY08F31B WHERE TCD = 66")
+        TestDb.Exec("INSERT INTO JISY08F31B (NENDO, TCD, HCD, DIV) VALUES (?, 66, 141, 1)", nendo)
+        TestDb.Exec("INSERT INTO JISY08F31B (NENDO, TCD, HCD, DIV, J0010, J0011) VALUES (?, 66, 141, 19, ?, 5), (?, 66, 141, 28, ?, NULL)", nendo, "O'Hara", nendo, "健診")
+        Dim pt As New ClsPrtput With {.gdsn = "kokuho"}
+        pt.Open()
+        Try
+            pt.gﾈﾝﾄﾞ = nendo
+            pt.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = 66
+            pt.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = 141
+            pt.J07036FS3(0)
+            pt.J07036FS4(0)
+            pt.J07036FS7()
+            pt.J07036FS8()
+        Finally
+            pt.Close()
+            TestDb.Exec("DELETE FROM JISY08F31B WHERE TCD = 66")
+        End Try
+        Assert.Equal("O'Hara", TestDb.Value("SELECT J301001 FROM JISYFINP3 WHERE TCD = 66 AND HCD = 141"))
+        Assert.Equal("健診", TestDb.Value("SELECT J401001 FROM JISYFINP4 WHERE TCD = 66 AND HCD = 141"))
+    End Sub
+
 End Class
