@@ -235,47 +235,47 @@ Partial Public Class ClsPrtput
 
                         ' Only the J2010 group is written as a quoted string literal. Groups J2011
                         ' to J2019 are written unquoted, as numbers.
-                        str_update_sql = str_update_sql + ",J201001 =  " + "'" + rd1("tb2_J0010") + "'"
+                        str_update_sql = str_update_sql + ",J201001 =  " + "'" + rd1("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If rd1("tb2_DIV") = 11 Then
 
-                        str_update_sql = str_update_sql + ",J201002 =  " + "'" + rd1("tb2_J0010") + "'"
+                        str_update_sql = str_update_sql + ",J201002 =  " + "'" + rd1("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If rd1("tb2_DIV") = 12 Then
 
-                        str_update_sql = str_update_sql + ",J201003 =  " + "'" + rd1("tb2_J0010") + "'"
+                        str_update_sql = str_update_sql + ",J201003 =  " + "'" + rd1("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If rd1("tb2_DIV") = 13 Then
 
-                        str_update_sql = str_update_sql + ",J201004 =  " + "'" + rd1("tb2_J0010") + "'"
+                        str_update_sql = str_update_sql + ",J201004 =  " + "'" + rd1("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If rd1("tb2_DIV") = 14 Then
 
-                        str_update_sql = str_update_sql + ",J201005 =  " + "'" + rd1("tb2_J0010") + "'"
+                        str_update_sql = str_update_sql + ",J201005 =  " + "'" + rd1("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If rd1("tb2_DIV") = 15 Then
 
-                        str_update_sql = str_update_sql + ",J201006 =  " + "'" + rd1("tb2_J0010") + "'"
+                        str_update_sql = str_update_sql + ",J201006 =  " + "'" + rd1("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If rd1("tb2_DIV") = 16 Then
 
-                        str_update_sql = str_update_sql + ",J201007 =  " + "'" + rd1("tb2_J0010") + "'"
+                        str_update_sql = str_update_sql + ",J201007 =  " + "'" + rd1("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If rd1("tb2_DIV") = 17 Then
 
-                        str_update_sql = str_update_sql + ",J201008 =  " + "'" + rd1("tb2_J0010") + "'"
+                        str_update_sql = str_update_sql + ",J201008 =  " + "'" + rd1("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If rd1("tb2_DIV") = 18 Then
 
-                        str_update_sql = str_update_sql + ",J201009 =  " + "'" + rd1("tb2_J0010") + "'"
+                        str_update_sql = str_update_sql + ",J201009 =  " + "'" + rd1("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     ' This repeats the DIV tests for group J2011, taking values from J0011. The

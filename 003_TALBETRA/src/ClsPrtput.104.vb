@@ -185,15 +185,15 @@ Partial Public Class ClsPrtput
                     Dim update As String = "UPDATE JISYFINP1 SET "
                     update += " NENDO =  " & "'" + odbcDR("tb1_NENDO") + "'"
                     '金額in
-                    If odbcDR("tb2_DIV") = 1 Then update += ",J101001 =  " & "'" + odbcDR("tb2_J0010") + "'"
-                    If odbcDR("tb2_DIV") = 2 Then update += ",J101002 =  " & "'" + odbcDR("tb2_J0010") + "'"
-                    If odbcDR("tb2_DIV") = 3 Then update += ",J101003 =  " & "'" + odbcDR("tb2_J0010") + "'"
-                    If odbcDR("tb2_DIV") = 4 Then update += ",J101004 =  " & "'" + odbcDR("tb2_J0010") + "'"
-                    If odbcDR("tb2_DIV") = 5 Then update += ",J101005 =  " & "'" + odbcDR("tb2_J0010") + "'"
-                    If odbcDR("tb2_DIV") = 6 Then update += ",J101006 =  " & "'" + odbcDR("tb2_J0010") + "'"
-                    If odbcDR("tb2_DIV") = 7 Then update += ",J101007 =  " & "'" + odbcDR("tb2_J0010") + "'"
-                    If odbcDR("tb2_DIV") = 8 Then update += ",J101008 =  " & "'" + odbcDR("tb2_J0010") + "'"
-                    If odbcDR("tb2_DIV") = 9 Then update += ",J101009 =  " & "'" + odbcDR("tb2_J0010") + "'"
+                    If odbcDR("tb2_DIV") = 1 Then update += ",J101001 =  " & "'" + odbcDR("tb2_J0010").ToString.Replace("'", "''") + "'"
+                    If odbcDR("tb2_DIV") = 2 Then update += ",J101002 =  " & "'" + odbcDR("tb2_J0010").ToString.Replace("'", "''") + "'"
+                    If odbcDR("tb2_DIV") = 3 Then update += ",J101003 =  " & "'" + odbcDR("tb2_J0010").ToString.Replace("'", "''") + "'"
+                    If odbcDR("tb2_DIV") = 4 Then update += ",J101004 =  " & "'" + odbcDR("tb2_J0010").ToString.Replace("'", "''") + "'"
+                    If odbcDR("tb2_DIV") = 5 Then update += ",J101005 =  " & "'" + odbcDR("tb2_J0010").ToString.Replace("'", "''") + "'"
+                    If odbcDR("tb2_DIV") = 6 Then update += ",J101006 =  " & "'" + odbcDR("tb2_J0010").ToString.Replace("'", "''") + "'"
+                    If odbcDR("tb2_DIV") = 7 Then update += ",J101007 =  " & "'" + odbcDR("tb2_J0010").ToString.Replace("'", "''") + "'"
+                    If odbcDR("tb2_DIV") = 8 Then update += ",J101008 =  " & "'" + odbcDR("tb2_J0010").ToString.Replace("'", "''") + "'"
+                    If odbcDR("tb2_DIV") = 9 Then update += ",J101009 =  " & "'" + odbcDR("tb2_J0010").ToString.Replace("'", "''") + "'"
                     '比利in
                     If odbcDR("tb2_DIV") = 1 Then update += ",J101101 =  " + odbcDR("tb2_J0011").ToString
                     If odbcDR("tb2_DIV") = 2 Then update += ",J101102 =  " + odbcDR("tb2_J0011").ToString

@@ -178,31 +178,31 @@ Partial Public Class ClsPrtput
                     Sql_Updata += " NENDO =  " & "'" + dr("tb1_NENDO") + "'"
 
                     If dr("tb2_DIV") = 28 Then
-                        Sql_Updata += ",J401001 =  " & "'" + dr("tb2_J0010") + "'"
+                        Sql_Updata += ",J401001 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If dr("tb2_DIV") = 29 Then
-                        Sql_Updata += ",J401002 =  " & "'" + dr("tb2_J0010") + "'"
+                        Sql_Updata += ",J401002 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If dr("tb2_DIV") = 30 Then
-                        Sql_Updata += ",J401003 =  " & "'" + dr("tb2_J0010") + "'"
+                        Sql_Updata += ",J401003 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If dr("tb2_DIV") = 31 Then
-                        Sql_Updata += ",J401004 =  " & "'" + dr("tb2_J0010") + "'"
+                        Sql_Updata += ",J401004 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If dr("tb2_DIV") = 32 Then
-                        Sql_Updata += ",J401005 =  " & "'" + dr("tb2_J0010") + "'"
+                        Sql_Updata += ",J401005 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If dr("tb2_DIV") = 33 Then
-                        Sql_Updata += ",J401006 =  " & "'" + dr("tb2_J0010") + "'"
+                        Sql_Updata += ",J401006 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If dr("tb2_DIV") = 34 Then
-                        Sql_Updata += ",J401007 =  " & "'" + dr("tb2_J0010") + "'"
+                        Sql_Updata += ",J401007 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If dr("tb2_DIV") = 35 Then
-                        Sql_Updata += ",J401008 =  " & "'" + dr("tb2_J0010") + "'"
+                        Sql_Updata += ",J401008 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If dr("tb2_DIV") = 36 Then
-                        Sql_Updata += ",J401009 =  " & "'" + dr("tb2_J0010") + "'"
+                        Sql_Updata += ",J401009 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
 

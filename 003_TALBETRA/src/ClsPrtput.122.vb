@@ -217,15 +217,15 @@ Partial Public Class ClsPrtput
                     sqlUP += " NENDO =  " & "'" + r1("tb1_NENDO") + "'"
 
 
-                    If r1("tb2_DIV") = 10 Then sqlUP += ",J201001 =  " & "'" + r1("tb2_J0010") + "'"
-                    If r1("tb2_DIV") = 11 Then sqlUP += ",J201002 =  " & "'" + r1("tb2_J0010") + "'"
-                    If r1("tb2_DIV") = 12 Then sqlUP += ",J201003 =  " & "'" + r1("tb2_J0010") + "'"
-                    If r1("tb2_DIV") = 13 Then sqlUP += ",J201004 =  " & "'" + r1("tb2_J0010") + "'"
-                    If r1("tb2_DIV") = 14 Then sqlUP += ",J201005 =  " & "'" + r1("tb2_J0010") + "'"
-                    If r1("tb2_DIV") = 15 Then sqlUP += ",J201006 =  " & "'" + r1("tb2_J0010") + "'"
-                    If r1("tb2_DIV") = 16 Then sqlUP += ",J201007 =  " & "'" + r1("tb2_J0010") + "'"
-                    If r1("tb2_DIV") = 17 Then sqlUP += ",J201008 =  " & "'" + r1("tb2_J0010") + "'"
-                    If r1("tb2_DIV") = 18 Then sqlUP += ",J201009 =  " & "'" + r1("tb2_J0010") + "'"
+                    If r1("tb2_DIV") = 10 Then sqlUP += ",J201001 =  " & "'" + r1("tb2_J0010").ToString.Replace("'", "''") + "'"
+                    If r1("tb2_DIV") = 11 Then sqlUP += ",J201002 =  " & "'" + r1("tb2_J0010").ToString.Replace("'", "''") + "'"
+                    If r1("tb2_DIV") = 12 Then sqlUP += ",J201003 =  " & "'" + r1("tb2_J0010").ToString.Replace("'", "''") + "'"
+                    If r1("tb2_DIV") = 13 Then sqlUP += ",J201004 =  " & "'" + r1("tb2_J0010").ToString.Replace("'", "''") + "'"
+                    If r1("tb2_DIV") = 14 Then sqlUP += ",J201005 =  " & "'" + r1("tb2_J0010").ToString.Replace("'", "''") + "'"
+                    If r1("tb2_DIV") = 15 Then sqlUP += ",J201006 =  " & "'" + r1("tb2_J0010").ToString.Replace("'", "''") + "'"
+                    If r1("tb2_DIV") = 16 Then sqlUP += ",J201007 =  " & "'" + r1("tb2_J0010").ToString.Replace("'", "''") + "'"
+                    If r1("tb2_DIV") = 17 Then sqlUP += ",J201008 =  " & "'" + r1("tb2_J0010").ToString.Replace("'", "''") + "'"
+                    If r1("tb2_DIV") = 18 Then sqlUP += ",J201009 =  " & "'" + r1("tb2_J0010").ToString.Replace("'", "''") + "'"
 
                     If r1("tb2_DIV") = 10 Then sqlUP += ",J201101 =  " + r1("tb2_J0011").ToString
                     If r1("tb2_DIV") = 11 Then sqlUP += ",J201102 =  " + r1("tb2_J0011").ToString

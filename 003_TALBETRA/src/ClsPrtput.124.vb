@@ -228,33 +228,33 @@ Partial Public Class ClsPrtput
 
                     'SQLを作成する。
                     If reader("tb2_DIV") = 28 Then     '予算前々年度　（総額）
-                        UPDATE_SQL += ",J401001 =  " & "'" + reader("tb2_J0010") + "'"
+                        UPDATE_SQL += ",J401001 =  " & "'" + reader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If reader("tb2_DIV") = 29 Then     '予算前年度　（総額）
-                        UPDATE_SQL += ",J401002 =  " & "'" + reader("tb2_J0010") + "'"
+                        UPDATE_SQL += ",J401002 =  " & "'" + reader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If reader("tb2_DIV") = 30 Then     '予算当初　（総額）
-                        UPDATE_SQL += ",J401003 =  " & "'" + reader("tb2_J0010") + "'"
+                        UPDATE_SQL += ",J401003 =  " & "'" + reader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If reader("tb2_DIV") = 31 Then     '２月補正　（総額）
-                        UPDATE_SQL += ",J401004 =  " & "'" + reader("tb2_J0010") + "'"
+                        UPDATE_SQL += ",J401004 =  " & "'" + reader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If reader("tb2_DIV") = 32 Then     '決算　（総額）
-                        UPDATE_SQL += ",J401005 =  " & "'" + reader("tb2_J0010") + "'"
+                        UPDATE_SQL += ",J401005 =  " & "'" + reader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If reader("tb2_DIV") = 33 Then     '決算-収入済額　（総額）
-                        UPDATE_SQL += ",J401006 =  " & "'" + reader("tb2_J0010") + "'"
+                        UPDATE_SQL += ",J401006 =  " & "'" + reader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If reader("tb2_DIV") = 34 Then     '決算-翌年度繰越額　（総額）
-                        UPDATE_SQL += ",J401007 =  " & "'" + reader("tb2_J0010") + "'"
+                        UPDATE_SQL += ",J401007 =  " & "'" + reader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If reader("tb2_DIV") = 35 Then     '決算-不在対策事業費　（総額）
-                        UPDATE_SQL += ",J401008 =  " & "'" + reader("tb2_J0010") + "'"
+                        UPDATE_SQL += ",J401008 =  " & "'" + reader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If reader("tb2_DIV") = 36 Then     '決算－児童クラブ　（総額）
-                        UPDATE_SQL += ",J401009 =  " & "'" + reader("tb2_J0010") + "'"
+                        UPDATE_SQL += ",J401009 =  " & "'" + reader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     '月別

@@ -195,39 +195,39 @@ Partial Public Class ClsPrtput
                     strSql += " NENDO =  " & "'" + odr("tb1_NENDO") + "'"
 
                     If odr("tb2_DIV") = 1 Then
-                        strSql += ",J101001 =  " & "'" + odr("tb2_J0010") + "'"
+                        strSql += ",J101001 =  " & "'" + odr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If odr("tb2_DIV") = 2 Then
-                        strSql += ",J101002 =  " & "'" + odr("tb2_J0010") + "'"
+                        strSql += ",J101002 =  " & "'" + odr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If odr("tb2_DIV") = 3 Then
-                        strSql += ",J101003 =  " & "'" + odr("tb2_J0010") + "'"
+                        strSql += ",J101003 =  " & "'" + odr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If odr("tb2_DIV") = 4 Then
-                        strSql += ",J101004 =  " & "'" + odr("tb2_J0010") + "'"
+                        strSql += ",J101004 =  " & "'" + odr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If odr("tb2_DIV") = 5 Then
-                        strSql += ",J101005 =  " & "'" + odr("tb2_J0010") + "'"
+                        strSql += ",J101005 =  " & "'" + odr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If odr("tb2_DIV") = 6 Then
-                        strSql += ",J101006 =  " & "'" + odr("tb2_J0010") + "'"
+                        strSql += ",J101006 =  " & "'" + odr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If odr("tb2_DIV") = 7 Then
-                        strSql += ",J101007 =  " & "'" + odr("tb2_J0010") + "'"
+                        strSql += ",J101007 =  " & "'" + odr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If odr("tb2_DIV") = 8 Then
-                        strSql += ",J101008 =  " & "'" + odr("tb2_J0010") + "'"
+                        strSql += ",J101008 =  " & "'" + odr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If odr("tb2_DIV") = 9 Then
-                        strSql += ",J101009 =  " & "'" + odr("tb2_J0010") + "'"
+                        strSql += ",J101009 =  " & "'" + odr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
 

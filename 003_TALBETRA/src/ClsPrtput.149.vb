@@ -225,13 +225,13 @@ Partial Public Class ClsPrtput
                     '' １（管理情報）
                     upd += " NENDO =  " & "'" + dbsn("tb1_NENDO") + "'" '  1 年度         :
                     ' 土地
-                    If dbsn("tb2_DIV") = 10 Then upd += ",J201001 =  " & "'" + dbsn("tb2_J0010") + "'"
-                    If dbsn("tb2_DIV") = 11 Then upd += ",J201002 =  " & "'" + dbsn("tb2_J0010") + "'"
-                    If dbsn("tb2_DIV") = 12 Then upd += ",J201003 =  " & "'" + dbsn("tb2_J0010") + "'"
-                    If dbsn("tb2_DIV") = 13 Then upd += ",J201004 =  " & "'" + dbsn("tb2_J0010") + "'"
-                    If dbsn("tb2_DIV") = 14 Then upd += ",J201005 =  " & "'" + dbsn("tb2_J0010") + "'"
-                    If dbsn("tb2_DIV") = 15 Then upd += ",J201006 =  " & "'" + dbsn("tb2_J0010") + "'"
-                    If dbsn("tb2_DIV") = 16 Then upd += ",J201007 =  " & "'" + dbsn("tb2_J0010") + "'"
+                    If dbsn("tb2_DIV") = 10 Then upd += ",J201001 =  " & "'" + dbsn("tb2_J0010").ToString.Replace("'", "''") + "'"
+                    If dbsn("tb2_DIV") = 11 Then upd += ",J201002 =  " & "'" + dbsn("tb2_J0010").ToString.Replace("'", "''") + "'"
+                    If dbsn("tb2_DIV") = 12 Then upd += ",J201003 =  " & "'" + dbsn("tb2_J0010").ToString.Replace("'", "''") + "'"
+                    If dbsn("tb2_DIV") = 13 Then upd += ",J201004 =  " & "'" + dbsn("tb2_J0010").ToString.Replace("'", "''") + "'"
+                    If dbsn("tb2_DIV") = 14 Then upd += ",J201005 =  " & "'" + dbsn("tb2_J0010").ToString.Replace("'", "''") + "'"
+                    If dbsn("tb2_DIV") = 15 Then upd += ",J201006 =  " & "'" + dbsn("tb2_J0010").ToString.Replace("'", "''") + "'"
+                    If dbsn("tb2_DIV") = 16 Then upd += ",J201007 =  " & "'" + dbsn("tb2_J0010").ToString.Replace("'", "''") + "'"
 
                     ' 家屋
                     If dbsn("tb2_DIV") = 10 Then upd += ",J201101 =  " & dbsn("tb2_J0011").ToString

@@ -189,25 +189,25 @@ Partial Public Class ClsPrtput
                     If dr!tb2_DIV = 28 Then
                         ' J0010 is written as a quoted text literal, while every other category is
                         ' written as a bare number.
-                        sqlcmd += ",J401001 =  " & "'" + dr("tb2_J0010") + "'"
+                        sqlcmd += ",J401001 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If dr!tb2_DIV = 29 Then
-                        sqlcmd += ",J401002 =  " & "'" + dr("tb2_J0010") + "'"
+                        sqlcmd += ",J401002 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If dr!tb2_DIV = 30 Then
-                        sqlcmd += ",J401003 =  " & "'" + dr("tb2_J0010") + "'"
+                        sqlcmd += ",J401003 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If dr!tb2_DIV = 31 Then
-                        sqlcmd += ",J401004 =  " & "'" + dr("tb2_J0010") + "'"
+                        sqlcmd += ",J401004 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If dr!tb2_DIV = 32 Then
-                        sqlcmd += ",J401005 =  " & "'" + dr("tb2_J0010") + "'"
+                        sqlcmd += ",J401005 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If dr!tb2_DIV = 33 Then
-                        sqlcmd += ",J401006 =  " & "'" + dr("tb2_J0010") + "'"
+                        sqlcmd += ",J401006 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If dr!tb2_DIV = 34 Then
-                        sqlcmd += ",J401007 =  " & "'" + dr("tb2_J0010") + "'"
+                        sqlcmd += ",J401007 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     ' The middle digits of each target follow its source category: J0011 goes to
                     ' J4011xx, J0012 to J4012xx, and so on. There is no J0016, so J0017 follows

@@ -209,25 +209,25 @@ Partial Public Class ClsPrtput
                     ' to J101003, J0011 to J101103 and J0019 to J101903. The query keeps DIV
                     ' between 1 and 7, so exactly one branch in each group of seven fires per row.
                     If dr("tb2_DIV") = 1 Then
-                        sUpdateSql += ",J101001 =  " & "'" + dr("tb2_J0010") + "'"
+                        sUpdateSql += ",J101001 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If dr("tb2_DIV") = 2 Then
-                        sUpdateSql += ",J101002 =  " & "'" + dr("tb2_J0010") + "'"
+                        sUpdateSql += ",J101002 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If dr("tb2_DIV") = 3 Then
-                        sUpdateSql += ",J101003 =  " & "'" + dr("tb2_J0010") + "'"
+                        sUpdateSql += ",J101003 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If dr("tb2_DIV") = 4 Then
-                        sUpdateSql += ",J101004 =  " & "'" + dr("tb2_J0010") + "'"
+                        sUpdateSql += ",J101004 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If dr("tb2_DIV") = 5 Then
-                        sUpdateSql += ",J101005 =  " & "'" + dr("tb2_J0010") + "'"
+                        sUpdateSql += ",J101005 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If dr("tb2_DIV") = 6 Then
-                        sUpdateSql += ",J101006 =  " & "'" + dr("tb2_J0010") + "'"
+                        sUpdateSql += ",J101006 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If dr("tb2_DIV") = 7 Then
-                        sUpdateSql += ",J101007 =  " & "'" + dr("tb2_J0010") + "'"
+                        sUpdateSql += ",J101007 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     ' J0010 is written as quoted text. J0011 to J0019 are written as bare values

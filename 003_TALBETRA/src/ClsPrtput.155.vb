@@ -219,25 +219,25 @@ Partial Public Class ClsPrtput
                         ' Only the J0010 group is written as a quoted text literal. The other nine
                         ' groups (J0011 to J0019) are inserted as bare ToString text, so their
                         ' values must already read as valid SQL literals.
-                        cmd2 += ",J201001 =  " & "'" + reader("tb2_J0010") + "'"
+                        cmd2 += ",J201001 =  " & "'" + reader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If reader("tb2_DIV") = 11 Then
-                        cmd2 += ",J201002 =  " & "'" + reader("tb2_J0010") + "'"
+                        cmd2 += ",J201002 =  " & "'" + reader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If reader("tb2_DIV") = 12 Then
-                        cmd2 += ",J201003 =  " & "'" + reader("tb2_J0010") + "'"
+                        cmd2 += ",J201003 =  " & "'" + reader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If reader("tb2_DIV") = 13 Then
-                        cmd2 += ",J201004 =  " & "'" + reader("tb2_J0010") + "'"
+                        cmd2 += ",J201004 =  " & "'" + reader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If reader("tb2_DIV") = 14 Then
-                        cmd2 += ",J201005 =  " & "'" + reader("tb2_J0010") + "'"
+                        cmd2 += ",J201005 =  " & "'" + reader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If reader("tb2_DIV") = 15 Then
-                        cmd2 += ",J201006 =  " & "'" + reader("tb2_J0010") + "'"
+                        cmd2 += ",J201006 =  " & "'" + reader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If reader("tb2_DIV") = 16 Then
-                        cmd2 += ",J201007 =  " & "'" + reader("tb2_J0010") + "'"
+                        cmd2 += ",J201007 =  " & "'" + reader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     ' J0011 fills group J2011; each block below follows the same pattern, with

@@ -196,25 +196,25 @@ Partial Public Class ClsPrtput
                     If dr("tb2_DIV") = 28 Then
                         ' J0010 is wrapped in quotes while the other groups go in unquoted, so
                         ' each literal form has to suit the type of its target column.
-                        moto += ",J401001 =  " & "'" + dr("tb2_J0010") + "'"
+                        moto += ",J401001 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If dr("tb2_DIV") = 29 Then
-                        moto += ",J401002 =  " & "'" + dr("tb2_J0010") + "'"
+                        moto += ",J401002 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If dr("tb2_DIV") = 30 Then
-                        moto += ",J401003 =  " & "'" + dr("tb2_J0010") + "'"
+                        moto += ",J401003 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If dr("tb2_DIV") = 31 Then
-                        moto += ",J401004 =  " & "'" + dr("tb2_J0010") + "'"
+                        moto += ",J401004 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If dr("tb2_DIV") = 32 Then
-                        moto += ",J401005 =  " & "'" + dr("tb2_J0010") + "'"
+                        moto += ",J401005 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If dr("tb2_DIV") = 33 Then
-                        moto += ",J401006 =  " & "'" + dr("tb2_J0010") + "'"
+                        moto += ",J401006 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If dr("tb2_DIV") = 34 Then
-                        moto += ",J401007 =  " & "'" + dr("tb2_J0010") + "'"
+                        moto += ",J401007 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     ' Source and target groups line up by digit: J0011 goes to J4011xx, J0012 to
                     ' J4012xx, and so on through J0019 to J4019xx. J0016 is not read, so the

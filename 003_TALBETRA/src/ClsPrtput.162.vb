@@ -203,25 +203,25 @@ Partial Public Class ClsPrtput
                         ' Only the J0010 value is wrapped in quotes. The blocks below insert their
                         ' values unquoted, so those source columns must render as numeric
                         ' literals.
-                        strUpdate += ",J301001 =  " & "'" + weReader.Item("tb2_J0010") + "'"
+                        strUpdate += ",J301001 =  " & "'" + weReader.Item("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If weReader.Item("tb2_DIV") = 20 Then
-                        strUpdate += ",J301002 =  " & "'" + weReader.Item("tb2_J0010") + "'"
+                        strUpdate += ",J301002 =  " & "'" + weReader.Item("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If weReader.Item("tb2_DIV") = 21 Then
-                        strUpdate += ",J301003 =  " & "'" + weReader.Item("tb2_J0010") + "'"
+                        strUpdate += ",J301003 =  " & "'" + weReader.Item("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If weReader.Item("tb2_DIV") = 22 Then
-                        strUpdate += ",J301004 =  " & "'" + weReader.Item("tb2_J0010") + "'"
+                        strUpdate += ",J301004 =  " & "'" + weReader.Item("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If weReader.Item("tb2_DIV") = 23 Then
-                        strUpdate += ",J301005 =  " & "'" + weReader.Item("tb2_J0010") + "'"
+                        strUpdate += ",J301005 =  " & "'" + weReader.Item("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If weReader.Item("tb2_DIV") = 24 Then
-                        strUpdate += ",J301006 =  " & "'" + weReader.Item("tb2_J0010") + "'"
+                        strUpdate += ",J301006 =  " & "'" + weReader.Item("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If weReader.Item("tb2_DIV") = 25 Then
-                        strUpdate += ",J301007 =  " & "'" + weReader.Item("tb2_J0010") + "'"
+                        strUpdate += ",J301007 =  " & "'" + weReader.Item("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     ' Block J3011nn takes J0011. Each following block J30xxnn takes source column

@@ -203,25 +203,25 @@ Partial Public Class ClsPrtput
                         ' J0010 is written as a quoted literal, while J0011 to J0019 below are
                         ' written as bare text from ToString. Only this column is sent as a string
                         ' value.
-                        updSql += ",J401001 =  " & "'" + dr("tb2_J0010") + "'"
+                        updSql += ",J401001 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If dr("tb2_DIV") = 29 Then
-                        updSql += ",J401002 =  " & "'" + dr("tb2_J0010") + "'"
+                        updSql += ",J401002 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If dr("tb2_DIV") = 30 Then
-                        updSql += ",J401003 =  " & "'" + dr("tb2_J0010") + "'"
+                        updSql += ",J401003 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If dr("tb2_DIV") = 31 Then
-                        updSql += ",J401004 =  " & "'" + dr("tb2_J0010") + "'"
+                        updSql += ",J401004 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If dr("tb2_DIV") = 32 Then
-                        updSql += ",J401005 =  " & "'" + dr("tb2_J0010") + "'"
+                        updSql += ",J401005 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If dr("tb2_DIV") = 33 Then
-                        updSql += ",J401006 =  " & "'" + dr("tb2_J0010") + "'"
+                        updSql += ",J401006 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If dr("tb2_DIV") = 34 Then
-                        updSql += ",J401007 =  " & "'" + dr("tb2_J0010") + "'"
+                        updSql += ",J401007 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If dr("tb2_DIV") = 28 Then

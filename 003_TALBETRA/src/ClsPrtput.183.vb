@@ -177,31 +177,31 @@ Partial Public Class ClsPrtput
                     sql2 += " NENDO =  " & "'" + ODR("tb1_NENDO") + "'"
 
                     If ODR("tb2_DIV") = 19 Then
-                        sql2 += ",J301001 =  " & "'" + ODR("tb2_J0010") + "'"
+                        sql2 += ",J301001 =  " & "'" + ODR("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If ODR("tb2_DIV") = 20 Then
-                        sql2 += ",J301002 =  " & "'" + ODR("tb2_J0010") + "'"
+                        sql2 += ",J301002 =  " & "'" + ODR("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If ODR("tb2_DIV") = 21 Then
-                        sql2 += ",J301003 =  " & "'" + ODR("tb2_J0010") + "'"
+                        sql2 += ",J301003 =  " & "'" + ODR("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If ODR("tb2_DIV") = 22 Then
-                        sql2 += ",J301004 =  " & "'" + ODR("tb2_J0010") + "'"
+                        sql2 += ",J301004 =  " & "'" + ODR("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If ODR("tb2_DIV") = 23 Then
-                        sql2 += ",J301005 =  " & "'" + ODR("tb2_J0010") + "'"
+                        sql2 += ",J301005 =  " & "'" + ODR("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If ODR("tb2_DIV") = 24 Then
-                        sql2 += ",J301006 =  " & "'" + ODR("tb2_J0010") + "'"
+                        sql2 += ",J301006 =  " & "'" + ODR("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If ODR("tb2_DIV") = 25 Then
-                        sql2 += ",J301007 =  " & "'" + ODR("tb2_J0010") + "'"
+                        sql2 += ",J301007 =  " & "'" + ODR("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If ODR("tb2_DIV") = 26 Then
-                        sql2 += ",J301008 =  " & "'" + ODR("tb2_J0010") + "'"
+                        sql2 += ",J301008 =  " & "'" + ODR("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If ODR("tb2_DIV") = 27 Then
-                        sql2 += ",J301009 =  " & "'" + ODR("tb2_J0010") + "'"
+                        sql2 += ",J301009 =  " & "'" + ODR("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If ODR("tb2_DIV") = 19 Then

@@ -217,31 +217,31 @@ Partial Public Class ClsPrtput
                         ' to 09 are written here, so columns with suffixes 10 to 15 keep whatever
                         ' JISYFINP2 already holds. J0010 is the only field wrapped in quotes as a
                         ' string literal.
-                        updSQL += ",J201001 =  " & "'" + odr("tb2_J0010") + "'"
+                        updSQL += ",J201001 =  " & "'" + odr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If odr("tb2_DIV") = 11 Then
-                        updSQL += ",J201002 =  " & "'" + odr("tb2_J0010") + "'"
+                        updSQL += ",J201002 =  " & "'" + odr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If odr("tb2_DIV") = 12 Then
-                        updSQL += ",J201003 =  " & "'" + odr("tb2_J0010") + "'"
+                        updSQL += ",J201003 =  " & "'" + odr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If odr("tb2_DIV") = 13 Then
-                        updSQL += ",J201004 =  " & "'" + odr("tb2_J0010") + "'"
+                        updSQL += ",J201004 =  " & "'" + odr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If odr("tb2_DIV") = 14 Then
-                        updSQL += ",J201005 =  " & "'" + odr("tb2_J0010") + "'"
+                        updSQL += ",J201005 =  " & "'" + odr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If odr("tb2_DIV") = 15 Then
-                        updSQL += ",J201006 =  " & "'" + odr("tb2_J0010") + "'"
+                        updSQL += ",J201006 =  " & "'" + odr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If odr("tb2_DIV") = 16 Then
-                        updSQL += ",J201007 =  " & "'" + odr("tb2_J0010") + "'"
+                        updSQL += ",J201007 =  " & "'" + odr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If odr("tb2_DIV") = 17 Then
-                        updSQL += ",J201008 =  " & "'" + odr("tb2_J0010") + "'"
+                        updSQL += ",J201008 =  " & "'" + odr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If odr("tb2_DIV") = 18 Then
-                        updSQL += ",J201009 =  " & "'" + odr("tb2_J0010") + "'"
+                        updSQL += ",J201009 =  " & "'" + odr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     '車台数
                     If odr("tb2_DIV") = 10 Then

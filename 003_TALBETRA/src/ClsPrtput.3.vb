@@ -202,49 +202,49 @@ Partial Public Class ClsPrtput
                     Dim UpdSql As String = "UPDATE JISYFINP1 SET "
                     UpdSql += " NENDO =  " & "'" + cn("tb1_NENDO") + "'"
                     If cn("tb2_DIV") = 1 Then
-                        UpdSql += ",J101001 =  " & "'" + cn("tb2_J0010") + "'"
+                        UpdSql += ",J101001 =  " & "'" + cn("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If cn("tb2_DIV") = 2 Then
-                        UpdSql += ",J101002 =  " & "'" + cn("tb2_J0010") + "'"
+                        UpdSql += ",J101002 =  " & "'" + cn("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If cn("tb2_DIV") = 3 Then
-                        UpdSql += ",J101003 =  " & "'" + cn("tb2_J0010") + "'"
+                        UpdSql += ",J101003 =  " & "'" + cn("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If cn("tb2_DIV") = 4 Then
-                        UpdSql += ",J101004 =  " & "'" + cn("tb2_J0010") + "'"
+                        UpdSql += ",J101004 =  " & "'" + cn("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If cn("tb2_DIV") = 5 Then
-                        UpdSql += ",J101005 =  " & "'" + cn("tb2_J0010") + "'"
+                        UpdSql += ",J101005 =  " & "'" + cn("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If cn("tb2_DIV") = 6 Then
-                        UpdSql += ",J101006 =  " & "'" + cn("tb2_J0010") + "'"
+                        UpdSql += ",J101006 =  " & "'" + cn("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If cn("tb2_DIV") = 7 Then
-                        UpdSql += ",J101007 =  " & "'" + cn("tb2_J0010") + "'"
+                        UpdSql += ",J101007 =  " & "'" + cn("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If cn("tb2_DIV") = 8 Then
-                        UpdSql += ",J101008 =  " & "'" + cn("tb2_J0010") + "'"
+                        UpdSql += ",J101008 =  " & "'" + cn("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If cn("tb2_DIV") = 9 Then
-                        UpdSql += ",J101009 =  " & "'" + cn("tb2_J0010") + "'"
+                        UpdSql += ",J101009 =  " & "'" + cn("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If cn("tb2_DIV") = 10 Then
-                        UpdSql += ",J101010 =  " & "'" + cn("tb2_J0010") + "'"
+                        UpdSql += ",J101010 =  " & "'" + cn("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If cn("tb2_DIV") = 11 Then
-                        UpdSql += ",J101011 =  " & "'" + cn("tb2_J0010") + "'"
+                        UpdSql += ",J101011 =  " & "'" + cn("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If cn("tb2_DIV") = 12 Then
-                        UpdSql += ",J101012 =  " & "'" + cn("tb2_J0010") + "'"
+                        UpdSql += ",J101012 =  " & "'" + cn("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If cn("tb2_DIV") = 13 Then
-                        UpdSql += ",J101013 =  " & "'" + cn("tb2_J0010") + "'"
+                        UpdSql += ",J101013 =  " & "'" + cn("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If cn("tb2_DIV") = 14 Then
-                        UpdSql += ",J101014 =  " & "'" + cn("tb2_J0010") + "'"
+                        UpdSql += ",J101014 =  " & "'" + cn("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If cn("tb2_DIV") = 15 Then
-                        UpdSql += ",J101015 =  " & "'" + cn("tb2_J0010") + "'"
+                        UpdSql += ",J101015 =  " & "'" + cn("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If cn("tb2_DIV") = 1 Then
                         UpdSql += ",J101101 =  " & cn("tb2_J0011").ToString

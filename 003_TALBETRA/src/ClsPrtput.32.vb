@@ -205,21 +205,21 @@ Partial Public Class ClsPrtput
                     ' Only one of the fifteen checks in each group can match, because the row has
                     ' a single DIV. Each row therefore sets exactly nine columns besides NENDO:
                     ' one per source column J0010 to J0019, skipping J0016.
-                    If dr("tb2_DIV") = 46 Then strupd += ",J401001 = " & " " & "'" + dr("tb2_J0010") + "'"
-                    If dr("tb2_DIV") = 47 Then strupd += ",J401002 = " & " " & "'" + dr("tb2_J0010") + "'"
-                    If dr("tb2_DIV") = 48 Then strupd += ",J401003 = " & " " & "'" + dr("tb2_J0010") + "'"
-                    If dr("tb2_DIV") = 49 Then strupd += ",J401004 = " & " " & "'" + dr("tb2_J0010") + "'"
-                    If dr("tb2_DIV") = 50 Then strupd += ",J401005 = " & " " & "'" + dr("tb2_J0010") + "'"
-                    If dr("tb2_DIV") = 51 Then strupd += ",J401006 = " & " " & "'" + dr("tb2_J0010") + "'"
-                    If dr("tb2_DIV") = 52 Then strupd += ",J401007 = " & " " & "'" + dr("tb2_J0010") + "'"
-                    If dr("tb2_DIV") = 53 Then strupd += ",J401008 = " & " " & "'" + dr("tb2_J0010") + "'"
-                    If dr("tb2_DIV") = 54 Then strupd += ",J401009 = " & " " & "'" + dr("tb2_J0010") + "'"
-                    If dr("tb2_DIV") = 55 Then strupd += ",J401010 = " & " " & "'" + dr("tb2_J0010") + "'"
-                    If dr("tb2_DIV") = 56 Then strupd += ",J401011 = " & " " & "'" + dr("tb2_J0010") + "'"
-                    If dr("tb2_DIV") = 57 Then strupd += ",J401012 = " & " " & "'" + dr("tb2_J0010") + "'"
-                    If dr("tb2_DIV") = 58 Then strupd += ",J401013 = " & " " & "'" + dr("tb2_J0010") + "'"
-                    If dr("tb2_DIV") = 59 Then strupd += ",J401014 = " & " " & "'" + dr("tb2_J0010") + "'"
-                    If dr("tb2_DIV") = 60 Then strupd += ",J401015 = " & " " & "'" + dr("tb2_J0010") + "'"
+                    If dr("tb2_DIV") = 46 Then strupd += ",J401001 = " & " " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
+                    If dr("tb2_DIV") = 47 Then strupd += ",J401002 = " & " " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
+                    If dr("tb2_DIV") = 48 Then strupd += ",J401003 = " & " " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
+                    If dr("tb2_DIV") = 49 Then strupd += ",J401004 = " & " " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
+                    If dr("tb2_DIV") = 50 Then strupd += ",J401005 = " & " " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
+                    If dr("tb2_DIV") = 51 Then strupd += ",J401006 = " & " " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
+                    If dr("tb2_DIV") = 52 Then strupd += ",J401007 = " & " " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
+                    If dr("tb2_DIV") = 53 Then strupd += ",J401008 = " & " " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
+                    If dr("tb2_DIV") = 54 Then strupd += ",J401009 = " & " " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
+                    If dr("tb2_DIV") = 55 Then strupd += ",J401010 = " & " " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
+                    If dr("tb2_DIV") = 56 Then strupd += ",J401011 = " & " " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
+                    If dr("tb2_DIV") = 57 Then strupd += ",J401012 = " & " " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
+                    If dr("tb2_DIV") = 58 Then strupd += ",J401013 = " & " " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
+                    If dr("tb2_DIV") = 59 Then strupd += ",J401014 = " & " " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
+                    If dr("tb2_DIV") = 60 Then strupd += ",J401015 = " & " " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
 
                     ' From here on the source value goes in as its unquoted ToString form, so it
                     ' must render as a literal the database accepts for the target column.

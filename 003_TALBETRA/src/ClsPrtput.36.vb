@@ -224,49 +224,49 @@ Partial Public Class ClsPrtput
                     If OdbcReader("tb2_DIV") = 16 Then
                         ' Only group 0 (J0010) is written as a quoted text literal; the nine
                         ' groups after it go in unquoted.
-                        strUPDATE += ",J201001 =  " & "'" + OdbcReader("tb2_J0010") + "'"
+                        strUPDATE += ",J201001 =  " & "'" + OdbcReader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If OdbcReader("tb2_DIV") = 17 Then
-                        strUPDATE += ",J201002 =  " & "'" + OdbcReader("tb2_J0010") + "'"
+                        strUPDATE += ",J201002 =  " & "'" + OdbcReader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If OdbcReader("tb2_DIV") = 18 Then
-                        strUPDATE += ",J201003 =  " & "'" + OdbcReader("tb2_J0010") + "'"
+                        strUPDATE += ",J201003 =  " & "'" + OdbcReader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If OdbcReader("tb2_DIV") = 19 Then
-                        strUPDATE += ",J201004 =  " & "'" + OdbcReader("tb2_J0010") + "'"
+                        strUPDATE += ",J201004 =  " & "'" + OdbcReader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If OdbcReader("tb2_DIV") = 20 Then
-                        strUPDATE += ",J201005 =  " & "'" + OdbcReader("tb2_J0010") + "'"
+                        strUPDATE += ",J201005 =  " & "'" + OdbcReader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If OdbcReader("tb2_DIV") = 21 Then
-                        strUPDATE += ",J201006 =  " & "'" + OdbcReader("tb2_J0010") + "'"
+                        strUPDATE += ",J201006 =  " & "'" + OdbcReader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If OdbcReader("tb2_DIV") = 22 Then
-                        strUPDATE += ",J201007 =  " & "'" + OdbcReader("tb2_J0010") + "'"
+                        strUPDATE += ",J201007 =  " & "'" + OdbcReader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If OdbcReader("tb2_DIV") = 23 Then
-                        strUPDATE += ",J201008 =  " & "'" + OdbcReader("tb2_J0010") + "'"
+                        strUPDATE += ",J201008 =  " & "'" + OdbcReader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If OdbcReader("tb2_DIV") = 24 Then
-                        strUPDATE += ",J201009 =  " & "'" + OdbcReader("tb2_J0010") + "'"
+                        strUPDATE += ",J201009 =  " & "'" + OdbcReader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If OdbcReader("tb2_DIV") = 25 Then
-                        strUPDATE += ",J201010 =  " & "'" + OdbcReader("tb2_J0010") + "'"
+                        strUPDATE += ",J201010 =  " & "'" + OdbcReader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If OdbcReader("tb2_DIV") = 26 Then
-                        strUPDATE += ",J201011 =  " & "'" + OdbcReader("tb2_J0010") + "'"
+                        strUPDATE += ",J201011 =  " & "'" + OdbcReader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If OdbcReader("tb2_DIV") = 27 Then
-                        strUPDATE += ",J201012 =  " & "'" + OdbcReader("tb2_J0010") + "'"
+                        strUPDATE += ",J201012 =  " & "'" + OdbcReader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If OdbcReader("tb2_DIV") = 28 Then
-                        strUPDATE += ",J201013 =  " & "'" + OdbcReader("tb2_J0010") + "'"
+                        strUPDATE += ",J201013 =  " & "'" + OdbcReader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If OdbcReader("tb2_DIV") = 29 Then
-                        strUPDATE += ",J201014 =  " & "'" + OdbcReader("tb2_J0010") + "'"
+                        strUPDATE += ",J201014 =  " & "'" + OdbcReader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If OdbcReader("tb2_DIV") = 30 Then
-                        strUPDATE += ",J201015 =  " & "'" + OdbcReader("tb2_J0010") + "'"
+                        strUPDATE += ",J201015 =  " & "'" + OdbcReader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     ' Group 1: J0011 goes to J2011 plus the slot. Example: DIV 16 writes J201101.
                     If OdbcReader("tb2_DIV") = 16 Then

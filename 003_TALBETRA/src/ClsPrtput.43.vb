@@ -213,39 +213,39 @@ Partial Public Class ClsPrtput
                         ' J0010 is the only source written as a quoted literal. The other eight
                         ' groups are inserted as bare text, so their values must already read as
                         ' literals the database accepts for those columns.
-                        strOK += ",J301001 =  " & "'" + odrTBL("tb2_J0010") + "'"        '専一水量１月
+                        strOK += ",J301001 =  " & "'" + odrTBL("tb2_J0010").ToString.Replace("'", "''") + "'"        '専一水量１月
                     End If
 
                     If odrTBL("tb2_DIV") = 20 Then
-                        strOK += ",J301002 =  " & "'" + odrTBL("tb2_J0010") + "'"
+                        strOK += ",J301002 =  " & "'" + odrTBL("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If odrTBL("tb2_DIV") = 21 Then
-                        strOK += ",J301003 =  " & "'" + odrTBL("tb2_J0010") + "'"
+                        strOK += ",J301003 =  " & "'" + odrTBL("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If odrTBL("tb2_DIV") = 22 Then
-                        strOK += ",J301004 =  " & "'" + odrTBL("tb2_J0010") + "'"
+                        strOK += ",J301004 =  " & "'" + odrTBL("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If odrTBL("tb2_DIV") = 23 Then
-                        strOK += ",J301005 =  " & "'" + odrTBL("tb2_J0010") + "'"
+                        strOK += ",J301005 =  " & "'" + odrTBL("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If odrTBL("tb2_DIV") = 24 Then
-                        strOK += ",J301006 =  " & "'" + odrTBL("tb2_J0010") + "'"
+                        strOK += ",J301006 =  " & "'" + odrTBL("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If odrTBL("tb2_DIV") = 25 Then
-                        strOK += ",J301007 =  " & "'" + odrTBL("tb2_J0010") + "'"
+                        strOK += ",J301007 =  " & "'" + odrTBL("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If odrTBL("tb2_DIV") = 26 Then
-                        strOK += ",J301008 =  " & "'" + odrTBL("tb2_J0010") + "'"
+                        strOK += ",J301008 =  " & "'" + odrTBL("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If odrTBL("tb2_DIV") = 27 Then
-                        strOK += ",J301009 =  " & "'" + odrTBL("tb2_J0010") + "'"
+                        strOK += ",J301009 =  " & "'" + odrTBL("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     ' This and each following group repeat the DIV-to-month rule above with a

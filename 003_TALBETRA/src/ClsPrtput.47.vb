@@ -230,15 +230,15 @@ Partial Public Class ClsPrtput
                     tmp += " NENDO =  " & "'" + dtPrtput("tb1_NENDO") + "'"
 
                     'まずは金額関連
-                    If dtPrtput("tb2_DIV") = 1 Then tmp += ",J101001 =  " & "'" + dtPrtput("tb2_J0010") + "'"
-                    If dtPrtput("tb2_DIV") = 2 Then tmp += ",J101002 =  " & "'" + dtPrtput("tb2_J0010") + "'"
-                    If dtPrtput("tb2_DIV") = 3 Then tmp += ",J101003 =  " & "'" + dtPrtput("tb2_J0010") + "'"
-                    If dtPrtput("tb2_DIV") = 4 Then tmp += ",J101004 =  " & "'" + dtPrtput("tb2_J0010") + "'"
-                    If dtPrtput("tb2_DIV") = 5 Then tmp += ",J101005 =  " & "'" + dtPrtput("tb2_J0010") + "'"
-                    If dtPrtput("tb2_DIV") = 6 Then tmp += ",J101006 =  " & "'" + dtPrtput("tb2_J0010") + "'"
-                    If dtPrtput("tb2_DIV") = 7 Then tmp += ",J101007 =  " & "'" + dtPrtput("tb2_J0010") + "'"
-                    If dtPrtput("tb2_DIV") = 8 Then tmp += ",J101008 =  " & "'" + dtPrtput("tb2_J0010") + "'"
-                    If dtPrtput("tb2_DIV") = 9 Then tmp += ",J101009 =  " & "'" + dtPrtput("tb2_J0010") + "'"
+                    If dtPrtput("tb2_DIV") = 1 Then tmp += ",J101001 =  " & "'" + dtPrtput("tb2_J0010").ToString.Replace("'", "''") + "'"
+                    If dtPrtput("tb2_DIV") = 2 Then tmp += ",J101002 =  " & "'" + dtPrtput("tb2_J0010").ToString.Replace("'", "''") + "'"
+                    If dtPrtput("tb2_DIV") = 3 Then tmp += ",J101003 =  " & "'" + dtPrtput("tb2_J0010").ToString.Replace("'", "''") + "'"
+                    If dtPrtput("tb2_DIV") = 4 Then tmp += ",J101004 =  " & "'" + dtPrtput("tb2_J0010").ToString.Replace("'", "''") + "'"
+                    If dtPrtput("tb2_DIV") = 5 Then tmp += ",J101005 =  " & "'" + dtPrtput("tb2_J0010").ToString.Replace("'", "''") + "'"
+                    If dtPrtput("tb2_DIV") = 6 Then tmp += ",J101006 =  " & "'" + dtPrtput("tb2_J0010").ToString.Replace("'", "''") + "'"
+                    If dtPrtput("tb2_DIV") = 7 Then tmp += ",J101007 =  " & "'" + dtPrtput("tb2_J0010").ToString.Replace("'", "''") + "'"
+                    If dtPrtput("tb2_DIV") = 8 Then tmp += ",J101008 =  " & "'" + dtPrtput("tb2_J0010").ToString.Replace("'", "''") + "'"
+                    If dtPrtput("tb2_DIV") = 9 Then tmp += ",J101009 =  " & "'" + dtPrtput("tb2_J0010").ToString.Replace("'", "''") + "'"
                     '次は数量関連
                     If dtPrtput("tb2_DIV") = 1 Then tmp += ",J101101 =  " & dtPrtput("tb2_J0011").ToString()
                     If dtPrtput("tb2_DIV") = 2 Then tmp += ",J101102 =  " & dtPrtput("tb2_J0011").ToString()

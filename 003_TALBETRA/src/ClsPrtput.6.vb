@@ -180,63 +180,63 @@ Partial Public Class ClsPrtput
                     Dim UPDATE1 As String = "UPDATE JISYFINP4 SET "
                     UPDATE1 += " NENDO =  " & "'" + dr("tb1_NENDO") + "'"
                     If dr("tb2_DIV") = 46 Then
-                        UPDATE1 += ",J401001 =  " & "'" + dr("tb2_J0010") + "'"
+                        UPDATE1 += ",J401001 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If dr("tb2_DIV") = 47 Then
-                        UPDATE1 += ",J401002 =  " & "'" + dr("tb2_J0010") + "'"
+                        UPDATE1 += ",J401002 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If dr("tb2_DIV") = 48 Then
-                        UPDATE1 += ",J401003 =  " & "'" + dr("tb2_J0010") + "'"
+                        UPDATE1 += ",J401003 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If dr("tb2_DIV") = 49 Then
-                        UPDATE1 += ",J401004 =  " & "'" + dr("tb2_J0010") + "'"
+                        UPDATE1 += ",J401004 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If dr("tb2_DIV") = 50 Then
-                        UPDATE1 += ",J401005 =  " & "'" + dr("tb2_J0010") + "'"
+                        UPDATE1 += ",J401005 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If dr("tb2_DIV") = 51 Then
-                        UPDATE1 += ",J401006 =  " & "'" + dr("tb2_J0010") + "'"
+                        UPDATE1 += ",J401006 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If dr("tb2_DIV") = 52 Then
-                        UPDATE1 += ",J401007 =  " & "'" + dr("tb2_J0010") + "'"
+                        UPDATE1 += ",J401007 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If dr("tb2_DIV") = 53 Then
-                        UPDATE1 += ",J401008 =  " & "'" + dr("tb2_J0010") + "'"
+                        UPDATE1 += ",J401008 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If dr("tb2_DIV") = 54 Then
-                        UPDATE1 += ",J401009 =  " & "'" + dr("tb2_J0010") + "'"
+                        UPDATE1 += ",J401009 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If dr("tb2_DIV") = 55 Then
-                        UPDATE1 += ",J401010 =  " & "'" + dr("tb2_J0010") + "'"
+                        UPDATE1 += ",J401010 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If dr("tb2_DIV") = 56 Then
-                        UPDATE1 += ",J401011 =  " & "'" + dr("tb2_J0010") + "'"
+                        UPDATE1 += ",J401011 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If dr("tb2_DIV") = 57 Then
-                        UPDATE1 += ",J401012 =  " & "'" + dr("tb2_J0010") + "'"
+                        UPDATE1 += ",J401012 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If dr("tb2_DIV") = 58 Then
-                        UPDATE1 += ",J401013 =  " & "'" + dr("tb2_J0010") + "'"
+                        UPDATE1 += ",J401013 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If dr("tb2_DIV") = 59 Then
-                        UPDATE1 += ",J401014 =  " & "'" + dr("tb2_J0010") + "'"
+                        UPDATE1 += ",J401014 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If dr("tb2_DIV") = 60 Then
-                        UPDATE1 += ",J401015 =  " & "'" + dr("tb2_J0010") + "'"
+                        UPDATE1 += ",J401015 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If dr("tb2_DIV") = 46 Then

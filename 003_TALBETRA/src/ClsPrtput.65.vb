@@ -240,7 +240,7 @@ Partial Public Class ClsPrtput
                     '------------------------------------------------------------------------------------------------------
                     If MyOdbcDR("tb2_DIV") = 1 Then
                         '-- 自己水源有水量
-                        sql += ",J101001 =  " & "'" + MyOdbcDR("tb2_J0010") + "'"
+                        sql += ",J101001 =  " & "'" + MyOdbcDR("tb2_J0010").ToString.Replace("'", "''") + "'"
 
                     End If
                     ' The query limits DIV to 1 through 9, so in each group exactly one of
@@ -248,42 +248,42 @@ Partial Public Class ClsPrtput
                     ' group: ten columns besides NENDO.
                     If MyOdbcDR("tb2_DIV") = 2 Then
                         '-- 自己水源有水量
-                        sql += ",J101002 =  " & "'" + MyOdbcDR("tb2_J0010") + "'"
+                        sql += ",J101002 =  " & "'" + MyOdbcDR("tb2_J0010").ToString.Replace("'", "''") + "'"
 
                     End If
                     If MyOdbcDR("tb2_DIV") = 3 Then
                         '-- 自己水源有水量
-                        sql += ",J101003 =  " & "'" + MyOdbcDR("tb2_J0010") + "'"
+                        sql += ",J101003 =  " & "'" + MyOdbcDR("tb2_J0010").ToString.Replace("'", "''") + "'"
 
                     End If
                     If MyOdbcDR("tb2_DIV") = 4 Then
                         '-- 自己水源有水量
-                        sql += ",J101004 =  " & "'" + MyOdbcDR("tb2_J0010") + "'"
+                        sql += ",J101004 =  " & "'" + MyOdbcDR("tb2_J0010").ToString.Replace("'", "''") + "'"
 
                     End If
                     If MyOdbcDR("tb2_DIV") = 5 Then
                         '-- 自己水源有水量
-                        sql += ",J101005 =  " & "'" + MyOdbcDR("tb2_J0010") + "'"
+                        sql += ",J101005 =  " & "'" + MyOdbcDR("tb2_J0010").ToString.Replace("'", "''") + "'"
 
                     End If
                     If MyOdbcDR("tb2_DIV") = 6 Then
                         '-- 自己水源有水量
-                        sql += ",J101006 =  " & "'" + MyOdbcDR("tb2_J0010") + "'"
+                        sql += ",J101006 =  " & "'" + MyOdbcDR("tb2_J0010").ToString.Replace("'", "''") + "'"
 
                     End If
                     If MyOdbcDR("tb2_DIV") = 7 Then
                         '-- 自己水源有水量
-                        sql += ",J101007 =  " & "'" + MyOdbcDR("tb2_J0010") + "'"
+                        sql += ",J101007 =  " & "'" + MyOdbcDR("tb2_J0010").ToString.Replace("'", "''") + "'"
 
                     End If
                     If MyOdbcDR("tb2_DIV") = 8 Then
                         '-- 自己水源有水量
-                        sql += ",J101008 =  " & "'" + MyOdbcDR("tb2_J0010") + "'"
+                        sql += ",J101008 =  " & "'" + MyOdbcDR("tb2_J0010").ToString.Replace("'", "''") + "'"
 
                     End If
                     If MyOdbcDR("tb2_DIV") = 9 Then
                         '-- 自己水源有水量
-                        sql += ",J101009 =  " & "'" + MyOdbcDR("tb2_J0010") + "'"
+                        sql += ",J101009 =  " & "'" + MyOdbcDR("tb2_J0010").ToString.Replace("'", "''") + "'"
 
                     End If
                     '------------------------------------------------------------------------------------------------------

@@ -195,39 +195,39 @@ Partial Public Class ClsPrtput
                     WRK_SQL += " NENDO =  " & "'" + udtReader2("tb1_NENDO") + "'"
 
                     If udtReader2("tb2_DIV") = 10 Then
-                        WRK_SQL += ",J201001 =  " & "'" + udtReader2("tb2_J0010") + "'"
+                        WRK_SQL += ",J201001 =  " & "'" + udtReader2("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If udtReader2("tb2_DIV") = 11 Then
-                        WRK_SQL += ",J201002 =  " & "'" + udtReader2("tb2_J0010") + "'"
+                        WRK_SQL += ",J201002 =  " & "'" + udtReader2("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If udtReader2("tb2_DIV") = 12 Then
-                        WRK_SQL += ",J201003 =  " & "'" + udtReader2("tb2_J0010") + "'"
+                        WRK_SQL += ",J201003 =  " & "'" + udtReader2("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If udtReader2("tb2_DIV") = 13 Then
-                        WRK_SQL += ",J201004 =  " & "'" + udtReader2("tb2_J0010") + "'"
+                        WRK_SQL += ",J201004 =  " & "'" + udtReader2("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If udtReader2("tb2_DIV") = 14 Then
-                        WRK_SQL += ",J201005 =  " & "'" + udtReader2("tb2_J0010") + "'"
+                        WRK_SQL += ",J201005 =  " & "'" + udtReader2("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If udtReader2("tb2_DIV") = 15 Then
-                        WRK_SQL += ",J201006 =  " & "'" + udtReader2("tb2_J0010") + "'"
+                        WRK_SQL += ",J201006 =  " & "'" + udtReader2("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If udtReader2("tb2_DIV") = 16 Then
-                        WRK_SQL += ",J201007 =  " & "'" + udtReader2("tb2_J0010") + "'"
+                        WRK_SQL += ",J201007 =  " & "'" + udtReader2("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If udtReader2("tb2_DIV") = 17 Then
-                        WRK_SQL += ",J201008 =  " & "'" + udtReader2("tb2_J0010") + "'"
+                        WRK_SQL += ",J201008 =  " & "'" + udtReader2("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If udtReader2("tb2_DIV") = 18 Then
-                        WRK_SQL += ",J201009 =  " & "'" + udtReader2("tb2_J0010") + "'"
+                        WRK_SQL += ",J201009 =  " & "'" + udtReader2("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If udtReader2("tb2_DIV") = 10 Then

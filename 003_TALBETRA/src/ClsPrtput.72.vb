@@ -201,15 +201,15 @@ Partial Public Class ClsPrtput
                     Dim sqlud As String = "UPDATE JISYFINP2 SET "
                     sqlud += " NENDO =  " & "'" + rds("tb1_NENDO") + "'"
 
-                    If rds("tb2_DIV") = 10 Then sqlud += ",J201001 =  " & "'" + rds("tb2_J0010") + "'"
-                    If rds("tb2_DIV") = 11 Then sqlud += ",J201002 =  " & "'" + rds("tb2_J0010") + "'"
-                    If rds("tb2_DIV") = 12 Then sqlud += ",J201003 =  " & "'" + rds("tb2_J0010") + "'"
-                    If rds("tb2_DIV") = 13 Then sqlud += ",J201004 =  " & "'" + rds("tb2_J0010") + "'"
-                    If rds("tb2_DIV") = 14 Then sqlud += ",J201005 =  " & "'" + rds("tb2_J0010") + "'"
-                    If rds("tb2_DIV") = 15 Then sqlud += ",J201006 =  " & "'" + rds("tb2_J0010") + "'"
-                    If rds("tb2_DIV") = 16 Then sqlud += ",J201007 =  " & "'" + rds("tb2_J0010") + "'"
-                    If rds("tb2_DIV") = 17 Then sqlud += ",J201008 =  " & "'" + rds("tb2_J0010") + "'"
-                    If rds("tb2_DIV") = 18 Then sqlud += ",J201009 =  " & "'" + rds("tb2_J0010") + "'"
+                    If rds("tb2_DIV") = 10 Then sqlud += ",J201001 =  " & "'" + rds("tb2_J0010").ToString.Replace("'", "''") + "'"
+                    If rds("tb2_DIV") = 11 Then sqlud += ",J201002 =  " & "'" + rds("tb2_J0010").ToString.Replace("'", "''") + "'"
+                    If rds("tb2_DIV") = 12 Then sqlud += ",J201003 =  " & "'" + rds("tb2_J0010").ToString.Replace("'", "''") + "'"
+                    If rds("tb2_DIV") = 13 Then sqlud += ",J201004 =  " & "'" + rds("tb2_J0010").ToString.Replace("'", "''") + "'"
+                    If rds("tb2_DIV") = 14 Then sqlud += ",J201005 =  " & "'" + rds("tb2_J0010").ToString.Replace("'", "''") + "'"
+                    If rds("tb2_DIV") = 15 Then sqlud += ",J201006 =  " & "'" + rds("tb2_J0010").ToString.Replace("'", "''") + "'"
+                    If rds("tb2_DIV") = 16 Then sqlud += ",J201007 =  " & "'" + rds("tb2_J0010").ToString.Replace("'", "''") + "'"
+                    If rds("tb2_DIV") = 17 Then sqlud += ",J201008 =  " & "'" + rds("tb2_J0010").ToString.Replace("'", "''") + "'"
+                    If rds("tb2_DIV") = 18 Then sqlud += ",J201009 =  " & "'" + rds("tb2_J0010").ToString.Replace("'", "''") + "'"
 
                     If rds("tb2_DIV") = 10 Then sqlud &= ",J201101 =  " & rds("tb2_J0011").ToString()
                     If rds("tb2_DIV") = 11 Then sqlud &= ",J201102 =  " & rds("tb2_J0011").ToString()

@@ -200,39 +200,39 @@ Partial Public Class ClsPrtput
 
 
                     If dbReader("tb2_DIV") = 10 Then
-                        sqlUpdate += ",J201001 =  " & "'" + dbReader("tb2_J0010") + "'"
+                        sqlUpdate += ",J201001 =  " & "'" + dbReader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If dbReader("tb2_DIV") = 11 Then
-                        sqlUpdate += ",J201002 =  " & "'" + dbReader("tb2_J0010") + "'"
+                        sqlUpdate += ",J201002 =  " & "'" + dbReader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If dbReader("tb2_DIV") = 12 Then
-                        sqlUpdate += ",J201003 =  " & "'" + dbReader("tb2_J0010") + "'"
+                        sqlUpdate += ",J201003 =  " & "'" + dbReader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If dbReader("tb2_DIV") = 13 Then
-                        sqlUpdate += ",J201004 =  " & "'" + dbReader("tb2_J0010") + "'"
+                        sqlUpdate += ",J201004 =  " & "'" + dbReader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If dbReader("tb2_DIV") = 14 Then
-                        sqlUpdate += ",J201005 =  " & "'" + dbReader("tb2_J0010") + "'"
+                        sqlUpdate += ",J201005 =  " & "'" + dbReader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If dbReader("tb2_DIV") = 15 Then
-                        sqlUpdate += ",J201006 =  " & "'" + dbReader("tb2_J0010") + "'"
+                        sqlUpdate += ",J201006 =  " & "'" + dbReader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If dbReader("tb2_DIV") = 16 Then
-                        sqlUpdate += ",J201007 =  " & "'" + dbReader("tb2_J0010") + "'"
+                        sqlUpdate += ",J201007 =  " & "'" + dbReader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If dbReader("tb2_DIV") = 17 Then
-                        sqlUpdate += ",J201008 =  " & "'" + dbReader("tb2_J0010") + "'"
+                        sqlUpdate += ",J201008 =  " & "'" + dbReader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If dbReader("tb2_DIV") = 18 Then
-                        sqlUpdate += ",J201009 =  " & "'" + dbReader("tb2_J0010") + "'"
+                        sqlUpdate += ",J201009 =  " & "'" + dbReader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     '*****************以下 tb2_J0011をセット

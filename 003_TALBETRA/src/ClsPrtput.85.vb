@@ -203,31 +203,31 @@ Partial Public Class ClsPrtput
                         ' unquoted through ToString, so they must be non-null numbers. A DBNull
                         ' renders as an empty string, which leaves an assignment with no value,
                         ' and that UPDATE fails into the Catch.
-                        LSSQL += ",J401001 =  " & "'" + RS("tb2_J0010") + "'"
+                        LSSQL += ",J401001 =  " & "'" + RS("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If RS("tb2_DIV") = 29 Then
-                        LSSQL += ",J401002 =  " & "'" + RS("tb2_J0010") + "'"
+                        LSSQL += ",J401002 =  " & "'" + RS("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If RS("tb2_DIV") = 30 Then
-                        LSSQL += ",J401003 =  " & "'" + RS("tb2_J0010") + "'"
+                        LSSQL += ",J401003 =  " & "'" + RS("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If RS("tb2_DIV") = 31 Then
-                        LSSQL += ",J401004 =  " & "'" + RS("tb2_J0010") + "'"
+                        LSSQL += ",J401004 =  " & "'" + RS("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If RS("tb2_DIV") = 32 Then
-                        LSSQL += ",J401005 =  " & "'" + RS("tb2_J0010") + "'"
+                        LSSQL += ",J401005 =  " & "'" + RS("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If RS("tb2_DIV") = 33 Then
-                        LSSQL += ",J401006 =  " & "'" + RS("tb2_J0010") + "'"
+                        LSSQL += ",J401006 =  " & "'" + RS("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If RS("tb2_DIV") = 34 Then
-                        LSSQL += ",J401007 =  " & "'" + RS("tb2_J0010") + "'"
+                        LSSQL += ",J401007 =  " & "'" + RS("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If RS("tb2_DIV") = 35 Then
-                        LSSQL += ",J401008 =  " & "'" + RS("tb2_J0010") + "'"
+                        LSSQL += ",J401008 =  " & "'" + RS("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If RS("tb2_DIV") = 36 Then
-                        LSSQL += ",J401009 =  " & "'" + RS("tb2_J0010") + "'"
+                        LSSQL += ",J401009 =  " & "'" + RS("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
                     If RS("tb2_DIV") = 28 Then

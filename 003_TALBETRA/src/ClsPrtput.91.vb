@@ -223,31 +223,31 @@ Partial Public Class ClsPrtput
                     ' DIV minus 27. For example, DIV 28 writes J401001, J401101 and so on through
                     ' J401901, and DIV 36 writes J401909.
                     If Row("tb2_DIV") = 28 Then
-                        sUpdSql += ",J401001 =  " & ("'" + Row("tb2_J0010") + "'")
+                        sUpdSql += ",J401001 =  " & ("'" + Row("tb2_J0010").ToString.Replace("'", "''") + "'")
                     End If
                     If Row("tb2_DIV") = 29 Then
-                        sUpdSql += ",J401002 =  " & ("'" + Row("tb2_J0010") + "'")
+                        sUpdSql += ",J401002 =  " & ("'" + Row("tb2_J0010").ToString.Replace("'", "''") + "'")
                     End If
                     If Row("tb2_DIV") = 30 Then
-                        sUpdSql += ",J401003 =  " & ("'" + Row("tb2_J0010") + "'")
+                        sUpdSql += ",J401003 =  " & ("'" + Row("tb2_J0010").ToString.Replace("'", "''") + "'")
                     End If
                     If Row("tb2_DIV") = 31 Then
-                        sUpdSql += ",J401004 =  " & ("'" + Row("tb2_J0010") + "'")
+                        sUpdSql += ",J401004 =  " & ("'" + Row("tb2_J0010").ToString.Replace("'", "''") + "'")
                     End If
                     If Row("tb2_DIV") = 32 Then
-                        sUpdSql += ",J401005 =  " & ("'" + Row("tb2_J0010") + "'")
+                        sUpdSql += ",J401005 =  " & ("'" + Row("tb2_J0010").ToString.Replace("'", "''") + "'")
                     End If
                     If Row("tb2_DIV") = 33 Then
-                        sUpdSql += ",J401006 =  " & ("'" + Row("tb2_J0010") + "'")
+                        sUpdSql += ",J401006 =  " & ("'" + Row("tb2_J0010").ToString.Replace("'", "''") + "'")
                     End If
                     If Row("tb2_DIV") = 34 Then
-                        sUpdSql += ",J401007 =  " & ("'" + Row("tb2_J0010") + "'")
+                        sUpdSql += ",J401007 =  " & ("'" + Row("tb2_J0010").ToString.Replace("'", "''") + "'")
                     End If
                     If Row("tb2_DIV") = 35 Then
-                        sUpdSql += ",J401008 =  " & ("'" + Row("tb2_J0010") + "'")
+                        sUpdSql += ",J401008 =  " & ("'" + Row("tb2_J0010").ToString.Replace("'", "''") + "'")
                     End If
                     If Row("tb2_DIV") = 36 Then
-                        sUpdSql += ",J401009 =  " & ("'" + Row("tb2_J0010") + "'")
+                        sUpdSql += ",J401009 =  " & ("'" + Row("tb2_J0010").ToString.Replace("'", "''") + "'")
                     End If
                     ' Same DIV-to-suffix mapping as the J0010 group, now copying tb2_J0011 into
                     ' the J4011xx columns. These values are added without surrounding quotes,
