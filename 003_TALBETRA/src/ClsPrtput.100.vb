@@ -282,410 +282,408 @@ Partial Public Class ClsPrtput
                     ' same pattern continues up to J2019 from J0019.
                     If rd1("tb2_DIV") = 10 Then
 
-                        ' ToString turns a null source value into an empty string, which leaves
-                        ' "J201101 =  ," in the statement. The database rejects the statement and
-                        ' the error reaches the Catch below.
-                        str_update_sql = str_update_sql + ",J201101 =  " + rd1("tb2_J0011").ToString
+                        ' A null source value is written as NULL.
+                        str_update_sql = str_update_sql + ",J201101 =  " + ToSqlLiteral(rd1("tb2_J0011"))
                     End If
 
                     If rd1("tb2_DIV") = 11 Then
 
-                        str_update_sql = str_update_sql + ",J201102 =  " + rd1("tb2_J0011").ToString
+                        str_update_sql = str_update_sql + ",J201102 =  " + ToSqlLiteral(rd1("tb2_J0011"))
                     End If
 
                     If rd1("tb2_DIV") = 12 Then
 
-                        str_update_sql = str_update_sql + ",J201103 =  " + rd1("tb2_J0011").ToString
+                        str_update_sql = str_update_sql + ",J201103 =  " + ToSqlLiteral(rd1("tb2_J0011"))
                     End If
 
                     If rd1("tb2_DIV") = 13 Then
 
-                        str_update_sql = str_update_sql + ",J201104 =  " + rd1("tb2_J0011").ToString
+                        str_update_sql = str_update_sql + ",J201104 =  " + ToSqlLiteral(rd1("tb2_J0011"))
                     End If
 
                     If rd1("tb2_DIV") = 14 Then
 
-                        str_update_sql = str_update_sql + ",J201105 =  " + rd1("tb2_J0011").ToString
+                        str_update_sql = str_update_sql + ",J201105 =  " + ToSqlLiteral(rd1("tb2_J0011"))
                     End If
 
                     If rd1("tb2_DIV") = 15 Then
 
-                        str_update_sql = str_update_sql + ",J201106 =  " + rd1("tb2_J0011").ToString
+                        str_update_sql = str_update_sql + ",J201106 =  " + ToSqlLiteral(rd1("tb2_J0011"))
                     End If
 
                     If rd1("tb2_DIV") = 16 Then
 
-                        str_update_sql = str_update_sql + ",J201107 =  " + rd1("tb2_J0011").ToString
+                        str_update_sql = str_update_sql + ",J201107 =  " + ToSqlLiteral(rd1("tb2_J0011"))
                     End If
 
                     If rd1("tb2_DIV") = 17 Then
 
-                        str_update_sql = str_update_sql + ",J201108 =  " + rd1("tb2_J0011").ToString
+                        str_update_sql = str_update_sql + ",J201108 =  " + ToSqlLiteral(rd1("tb2_J0011"))
                     End If
 
                     If rd1("tb2_DIV") = 18 Then
 
-                        str_update_sql = str_update_sql + ",J201109 =  " + rd1("tb2_J0011").ToString
+                        str_update_sql = str_update_sql + ",J201109 =  " + ToSqlLiteral(rd1("tb2_J0011"))
                     End If
 
                     If rd1("tb2_DIV") = 10 Then
 
-                        str_update_sql = str_update_sql + ",J201201 =  " + rd1("tb2_J0012").ToString
+                        str_update_sql = str_update_sql + ",J201201 =  " + ToSqlLiteral(rd1("tb2_J0012"))
                     End If
 
                     If rd1("tb2_DIV") = 11 Then
 
-                        str_update_sql = str_update_sql + ",J201202 =  " + rd1("tb2_J0012").ToString
+                        str_update_sql = str_update_sql + ",J201202 =  " + ToSqlLiteral(rd1("tb2_J0012"))
                     End If
 
                     If rd1("tb2_DIV") = 12 Then
 
-                        str_update_sql = str_update_sql + ",J201203 =  " + rd1("tb2_J0012").ToString
+                        str_update_sql = str_update_sql + ",J201203 =  " + ToSqlLiteral(rd1("tb2_J0012"))
                     End If
 
                     If rd1("tb2_DIV") = 13 Then
 
-                        str_update_sql = str_update_sql + ",J201204 =  " + rd1("tb2_J0012").ToString
+                        str_update_sql = str_update_sql + ",J201204 =  " + ToSqlLiteral(rd1("tb2_J0012"))
                     End If
 
                     If rd1("tb2_DIV") = 14 Then
 
-                        str_update_sql = str_update_sql + ",J201205 =  " + rd1("tb2_J0012").ToString
+                        str_update_sql = str_update_sql + ",J201205 =  " + ToSqlLiteral(rd1("tb2_J0012"))
                     End If
 
                     If rd1("tb2_DIV") = 15 Then
 
-                        str_update_sql = str_update_sql + ",J201206 =  " + rd1("tb2_J0012").ToString
+                        str_update_sql = str_update_sql + ",J201206 =  " + ToSqlLiteral(rd1("tb2_J0012"))
                     End If
 
                     If rd1("tb2_DIV") = 16 Then
 
-                        str_update_sql = str_update_sql + ",J201207 =  " + rd1("tb2_J0012").ToString
+                        str_update_sql = str_update_sql + ",J201207 =  " + ToSqlLiteral(rd1("tb2_J0012"))
                     End If
 
                     If rd1("tb2_DIV") = 17 Then
 
-                        str_update_sql = str_update_sql + ",J201208 =  " + rd1("tb2_J0012").ToString
+                        str_update_sql = str_update_sql + ",J201208 =  " + ToSqlLiteral(rd1("tb2_J0012"))
                     End If
 
                     If rd1("tb2_DIV") = 18 Then
 
-                        str_update_sql = str_update_sql + ",J201209 =  " + rd1("tb2_J0012").ToString
+                        str_update_sql = str_update_sql + ",J201209 =  " + ToSqlLiteral(rd1("tb2_J0012"))
                     End If
 
                     If rd1("tb2_DIV") = 10 Then
 
-                        str_update_sql = str_update_sql + ",J201301 =  " + rd1("tb2_J0013").ToString
+                        str_update_sql = str_update_sql + ",J201301 =  " + ToSqlLiteral(rd1("tb2_J0013"))
                     End If
 
                     If rd1("tb2_DIV") = 11 Then
 
-                        str_update_sql = str_update_sql + ",J201302 =  " + rd1("tb2_J0013").ToString
+                        str_update_sql = str_update_sql + ",J201302 =  " + ToSqlLiteral(rd1("tb2_J0013"))
                     End If
 
                     If rd1("tb2_DIV") = 12 Then
 
-                        str_update_sql = str_update_sql + ",J201303 =  " + rd1("tb2_J0013").ToString
+                        str_update_sql = str_update_sql + ",J201303 =  " + ToSqlLiteral(rd1("tb2_J0013"))
                     End If
 
                     If rd1("tb2_DIV") = 13 Then
 
-                        str_update_sql = str_update_sql + ",J201304 =  " + rd1("tb2_J0013").ToString
+                        str_update_sql = str_update_sql + ",J201304 =  " + ToSqlLiteral(rd1("tb2_J0013"))
                     End If
 
                     If rd1("tb2_DIV") = 14 Then
 
-                        str_update_sql = str_update_sql + ",J201305 =  " + rd1("tb2_J0013").ToString
+                        str_update_sql = str_update_sql + ",J201305 =  " + ToSqlLiteral(rd1("tb2_J0013"))
                     End If
 
                     If rd1("tb2_DIV") = 15 Then
 
-                        str_update_sql = str_update_sql + ",J201306 =  " + rd1("tb2_J0013").ToString
+                        str_update_sql = str_update_sql + ",J201306 =  " + ToSqlLiteral(rd1("tb2_J0013"))
                     End If
 
                     If rd1("tb2_DIV") = 16 Then
 
-                        str_update_sql = str_update_sql + ",J201307 =  " + rd1("tb2_J0013").ToString
+                        str_update_sql = str_update_sql + ",J201307 =  " + ToSqlLiteral(rd1("tb2_J0013"))
                     End If
 
                     If rd1("tb2_DIV") = 17 Then
 
-                        str_update_sql = str_update_sql + ",J201308 =  " + rd1("tb2_J0013").ToString
+                        str_update_sql = str_update_sql + ",J201308 =  " + ToSqlLiteral(rd1("tb2_J0013"))
                     End If
 
                     If rd1("tb2_DIV") = 18 Then
 
-                        str_update_sql = str_update_sql + ",J201309 =  " + rd1("tb2_J0013").ToString
+                        str_update_sql = str_update_sql + ",J201309 =  " + ToSqlLiteral(rd1("tb2_J0013"))
                     End If
 
                     If rd1("tb2_DIV") = 10 Then
 
-                        str_update_sql = str_update_sql + ",J201401 =  " + rd1("tb2_J0014").ToString
+                        str_update_sql = str_update_sql + ",J201401 =  " + ToSqlLiteral(rd1("tb2_J0014"))
                     End If
 
                     If rd1("tb2_DIV") = 11 Then
 
-                        str_update_sql = str_update_sql + ",J201402 =  " + rd1("tb2_J0014").ToString
+                        str_update_sql = str_update_sql + ",J201402 =  " + ToSqlLiteral(rd1("tb2_J0014"))
                     End If
 
                     If rd1("tb2_DIV") = 12 Then
 
-                        str_update_sql = str_update_sql + ",J201403 =  " + rd1("tb2_J0014").ToString
+                        str_update_sql = str_update_sql + ",J201403 =  " + ToSqlLiteral(rd1("tb2_J0014"))
                     End If
 
                     If rd1("tb2_DIV") = 13 Then
 
-                        str_update_sql = str_update_sql + ",J201404 =  " + rd1("tb2_J0014").ToString
+                        str_update_sql = str_update_sql + ",J201404 =  " + ToSqlLiteral(rd1("tb2_J0014"))
                     End If
 
                     If rd1("tb2_DIV") = 14 Then
 
-                        str_update_sql = str_update_sql + ",J201405 =  " + rd1("tb2_J0014").ToString
+                        str_update_sql = str_update_sql + ",J201405 =  " + ToSqlLiteral(rd1("tb2_J0014"))
                     End If
 
                     If rd1("tb2_DIV") = 15 Then
 
-                        str_update_sql = str_update_sql + ",J201406 =  " + rd1("tb2_J0014").ToString
+                        str_update_sql = str_update_sql + ",J201406 =  " + ToSqlLiteral(rd1("tb2_J0014"))
                     End If
 
                     If rd1("tb2_DIV") = 16 Then
 
-                        str_update_sql = str_update_sql + ",J201407 =  " + rd1("tb2_J0014").ToString
+                        str_update_sql = str_update_sql + ",J201407 =  " + ToSqlLiteral(rd1("tb2_J0014"))
                     End If
 
                     If rd1("tb2_DIV") = 17 Then
 
-                        str_update_sql = str_update_sql + ",J201408 =  " + rd1("tb2_J0014").ToString
+                        str_update_sql = str_update_sql + ",J201408 =  " + ToSqlLiteral(rd1("tb2_J0014"))
                     End If
 
                     If rd1("tb2_DIV") = 18 Then
 
-                        str_update_sql = str_update_sql + ",J201409 =  " + rd1("tb2_J0014").ToString
+                        str_update_sql = str_update_sql + ",J201409 =  " + ToSqlLiteral(rd1("tb2_J0014"))
                     End If
 
                     If rd1("tb2_DIV") = 10 Then
 
-                        str_update_sql = str_update_sql + ",J201501 =  " + rd1("tb2_J0015").ToString
+                        str_update_sql = str_update_sql + ",J201501 =  " + ToSqlLiteral(rd1("tb2_J0015"))
                     End If
 
                     If rd1("tb2_DIV") = 11 Then
 
-                        str_update_sql = str_update_sql + ",J201502 =  " + rd1("tb2_J0015").ToString
+                        str_update_sql = str_update_sql + ",J201502 =  " + ToSqlLiteral(rd1("tb2_J0015"))
                     End If
 
                     If rd1("tb2_DIV") = 12 Then
 
-                        str_update_sql = str_update_sql + ",J201503 =  " + rd1("tb2_J0015").ToString
+                        str_update_sql = str_update_sql + ",J201503 =  " + ToSqlLiteral(rd1("tb2_J0015"))
                     End If
 
                     If rd1("tb2_DIV") = 13 Then
 
-                        str_update_sql = str_update_sql + ",J201504 =  " + rd1("tb2_J0015").ToString
+                        str_update_sql = str_update_sql + ",J201504 =  " + ToSqlLiteral(rd1("tb2_J0015"))
                     End If
 
                     If rd1("tb2_DIV") = 14 Then
 
-                        str_update_sql = str_update_sql + ",J201505 =  " + rd1("tb2_J0015").ToString
+                        str_update_sql = str_update_sql + ",J201505 =  " + ToSqlLiteral(rd1("tb2_J0015"))
                     End If
 
                     If rd1("tb2_DIV") = 15 Then
 
-                        str_update_sql = str_update_sql + ",J201506 =  " + rd1("tb2_J0015").ToString
+                        str_update_sql = str_update_sql + ",J201506 =  " + ToSqlLiteral(rd1("tb2_J0015"))
                     End If
 
                     If rd1("tb2_DIV") = 16 Then
 
-                        str_update_sql = str_update_sql + ",J201507 =  " + rd1("tb2_J0015").ToString
+                        str_update_sql = str_update_sql + ",J201507 =  " + ToSqlLiteral(rd1("tb2_J0015"))
                     End If
 
                     If rd1("tb2_DIV") = 17 Then
 
-                        str_update_sql = str_update_sql + ",J201508 =  " + rd1("tb2_J0015").ToString
+                        str_update_sql = str_update_sql + ",J201508 =  " + ToSqlLiteral(rd1("tb2_J0015"))
                     End If
 
                     If rd1("tb2_DIV") = 18 Then
 
-                        str_update_sql = str_update_sql + ",J201509 =  " + rd1("tb2_J0015").ToString
+                        str_update_sql = str_update_sql + ",J201509 =  " + ToSqlLiteral(rd1("tb2_J0015"))
                     End If
 
                     If rd1("tb2_DIV") = 10 Then
 
-                        str_update_sql = str_update_sql + ",J201601 =  " + rd1("tb2_J0016").ToString
+                        str_update_sql = str_update_sql + ",J201601 =  " + ToSqlLiteral(rd1("tb2_J0016"))
                     End If
 
                     If rd1("tb2_DIV") = 11 Then
 
-                        str_update_sql = str_update_sql + ",J201602 =  " + rd1("tb2_J0016").ToString
+                        str_update_sql = str_update_sql + ",J201602 =  " + ToSqlLiteral(rd1("tb2_J0016"))
                     End If
 
                     If rd1("tb2_DIV") = 12 Then
 
-                        str_update_sql = str_update_sql + ",J201603 =  " + rd1("tb2_J0016").ToString
+                        str_update_sql = str_update_sql + ",J201603 =  " + ToSqlLiteral(rd1("tb2_J0016"))
                     End If
 
                     If rd1("tb2_DIV") = 13 Then
 
-                        str_update_sql = str_update_sql + ",J201604 =  " + rd1("tb2_J0016").ToString
+                        str_update_sql = str_update_sql + ",J201604 =  " + ToSqlLiteral(rd1("tb2_J0016"))
                     End If
 
                     If rd1("tb2_DIV") = 14 Then
 
-                        str_update_sql = str_update_sql + ",J201605 =  " + rd1("tb2_J0016").ToString
+                        str_update_sql = str_update_sql + ",J201605 =  " + ToSqlLiteral(rd1("tb2_J0016"))
                     End If
 
                     If rd1("tb2_DIV") = 15 Then
 
-                        str_update_sql = str_update_sql + ",J201606 =  " + rd1("tb2_J0016").ToString
+                        str_update_sql = str_update_sql + ",J201606 =  " + ToSqlLiteral(rd1("tb2_J0016"))
                     End If
 
                     If rd1("tb2_DIV") = 16 Then
 
-                        str_update_sql = str_update_sql + ",J201607 =  " + rd1("tb2_J0016").ToString
+                        str_update_sql = str_update_sql + ",J201607 =  " + ToSqlLiteral(rd1("tb2_J0016"))
                     End If
 
                     If rd1("tb2_DIV") = 17 Then
 
-                        str_update_sql = str_update_sql + ",J201608 =  " + rd1("tb2_J0016").ToString
+                        str_update_sql = str_update_sql + ",J201608 =  " + ToSqlLiteral(rd1("tb2_J0016"))
                     End If
 
                     If rd1("tb2_DIV") = 18 Then
 
-                        str_update_sql = str_update_sql + ",J201609 =  " + rd1("tb2_J0016").ToString
+                        str_update_sql = str_update_sql + ",J201609 =  " + ToSqlLiteral(rd1("tb2_J0016"))
                     End If
 
                     If rd1("tb2_DIV") = 10 Then
 
-                        str_update_sql = str_update_sql + ",J201701 =  " + rd1("tb2_J0017").ToString
+                        str_update_sql = str_update_sql + ",J201701 =  " + ToSqlLiteral(rd1("tb2_J0017"))
                     End If
 
                     If rd1("tb2_DIV") = 11 Then
 
-                        str_update_sql = str_update_sql + ",J201702 =  " + rd1("tb2_J0017").ToString
+                        str_update_sql = str_update_sql + ",J201702 =  " + ToSqlLiteral(rd1("tb2_J0017"))
                     End If
 
                     If rd1("tb2_DIV") = 12 Then
 
-                        str_update_sql = str_update_sql + ",J201703 =  " + rd1("tb2_J0017").ToString
+                        str_update_sql = str_update_sql + ",J201703 =  " + ToSqlLiteral(rd1("tb2_J0017"))
                     End If
 
                     If rd1("tb2_DIV") = 13 Then
 
-                        str_update_sql = str_update_sql + ",J201704 =  " + rd1("tb2_J0017").ToString
+                        str_update_sql = str_update_sql + ",J201704 =  " + ToSqlLiteral(rd1("tb2_J0017"))
                     End If
 
                     If rd1("tb2_DIV") = 14 Then
 
-                        str_update_sql = str_update_sql + ",J201705 =  " + rd1("tb2_J0017").ToString
+                        str_update_sql = str_update_sql + ",J201705 =  " + ToSqlLiteral(rd1("tb2_J0017"))
                     End If
 
                     If rd1("tb2_DIV") = 15 Then
 
-                        str_update_sql = str_update_sql + ",J201706 =  " + rd1("tb2_J0017").ToString
+                        str_update_sql = str_update_sql + ",J201706 =  " + ToSqlLiteral(rd1("tb2_J0017"))
                     End If
 
                     If rd1("tb2_DIV") = 16 Then
 
-                        str_update_sql = str_update_sql + ",J201707 =  " + rd1("tb2_J0017").ToString
+                        str_update_sql = str_update_sql + ",J201707 =  " + ToSqlLiteral(rd1("tb2_J0017"))
                     End If
 
                     If rd1("tb2_DIV") = 17 Then
 
-                        str_update_sql = str_update_sql + ",J201708 =  " + rd1("tb2_J0017").ToString
+                        str_update_sql = str_update_sql + ",J201708 =  " + ToSqlLiteral(rd1("tb2_J0017"))
                     End If
 
                     If rd1("tb2_DIV") = 18 Then
 
-                        str_update_sql = str_update_sql + ",J201709 =  " + rd1("tb2_J0017").ToString
+                        str_update_sql = str_update_sql + ",J201709 =  " + ToSqlLiteral(rd1("tb2_J0017"))
                     End If
 
                     If rd1("tb2_DIV") = 10 Then
 
-                        str_update_sql = str_update_sql + ",J201801 =  " + rd1("tb2_J0018").ToString
+                        str_update_sql = str_update_sql + ",J201801 =  " + ToSqlLiteral(rd1("tb2_J0018"))
                     End If
 
                     If rd1("tb2_DIV") = 11 Then
 
-                        str_update_sql = str_update_sql + ",J201802 =  " + rd1("tb2_J0018").ToString
+                        str_update_sql = str_update_sql + ",J201802 =  " + ToSqlLiteral(rd1("tb2_J0018"))
                     End If
 
                     If rd1("tb2_DIV") = 12 Then
 
-                        str_update_sql = str_update_sql + ",J201803 =  " + rd1("tb2_J0018").ToString
+                        str_update_sql = str_update_sql + ",J201803 =  " + ToSqlLiteral(rd1("tb2_J0018"))
                     End If
 
                     If rd1("tb2_DIV") = 13 Then
 
-                        str_update_sql = str_update_sql + ",J201804 =  " + rd1("tb2_J0018").ToString
+                        str_update_sql = str_update_sql + ",J201804 =  " + ToSqlLiteral(rd1("tb2_J0018"))
                     End If
 
                     If rd1("tb2_DIV") = 14 Then
 
-                        str_update_sql = str_update_sql + ",J201805 =  " + rd1("tb2_J0018").ToString
+                        str_update_sql = str_update_sql + ",J201805 =  " + ToSqlLiteral(rd1("tb2_J0018"))
                     End If
 
                     If rd1("tb2_DIV") = 15 Then
 
-                        str_update_sql = str_update_sql + ",J201806 =  " + rd1("tb2_J0018").ToString
+                        str_update_sql = str_update_sql + ",J201806 =  " + ToSqlLiteral(rd1("tb2_J0018"))
                     End If
 
                     If rd1("tb2_DIV") = 16 Then
 
-                        str_update_sql = str_update_sql + ",J201807 =  " + rd1("tb2_J0018").ToString
+                        str_update_sql = str_update_sql + ",J201807 =  " + ToSqlLiteral(rd1("tb2_J0018"))
                     End If
 
                     If rd1("tb2_DIV") = 17 Then
 
-                        str_update_sql = str_update_sql + ",J201808 =  " + rd1("tb2_J0018").ToString
+                        str_update_sql = str_update_sql + ",J201808 =  " + ToSqlLiteral(rd1("tb2_J0018"))
                     End If
 
                     If rd1("tb2_DIV") = 18 Then
 
-                        str_update_sql = str_update_sql + ",J201809 =  " + rd1("tb2_J0018").ToString
+                        str_update_sql = str_update_sql + ",J201809 =  " + ToSqlLiteral(rd1("tb2_J0018"))
                     End If
 
                     If rd1("tb2_DIV") = 10 Then
 
-                        str_update_sql = str_update_sql + ",J201901 =  " + rd1("tb2_J0019").ToString
+                        str_update_sql = str_update_sql + ",J201901 =  " + ToSqlLiteral(rd1("tb2_J0019"))
                     End If
 
                     If rd1("tb2_DIV") = 11 Then
 
-                        str_update_sql = str_update_sql + ",J201902 =  " + rd1("tb2_J0019").ToString
+                        str_update_sql = str_update_sql + ",J201902 =  " + ToSqlLiteral(rd1("tb2_J0019"))
                     End If
 
                     If rd1("tb2_DIV") = 12 Then
 
-                        str_update_sql = str_update_sql + ",J201903 =  " + rd1("tb2_J0019").ToString
+                        str_update_sql = str_update_sql + ",J201903 =  " + ToSqlLiteral(rd1("tb2_J0019"))
                     End If
 
                     If rd1("tb2_DIV") = 13 Then
 
-                        str_update_sql = str_update_sql + ",J201904 =  " + rd1("tb2_J0019").ToString
+                        str_update_sql = str_update_sql + ",J201904 =  " + ToSqlLiteral(rd1("tb2_J0019"))
                     End If
 
                     If rd1("tb2_DIV") = 14 Then
 
-                        str_update_sql = str_update_sql + ",J201905 =  " + rd1("tb2_J0019").ToString
+                        str_update_sql = str_update_sql + ",J201905 =  " + ToSqlLiteral(rd1("tb2_J0019"))
                     End If
 
                     If rd1("tb2_DIV") = 15 Then
 
-                        str_update_sql = str_update_sql + ",J201906 =  " + rd1("tb2_J0019").ToString
+                        str_update_sql = str_update_sql + ",J201906 =  " + ToSqlLiteral(rd1("tb2_J0019"))
                     End If
 
                     If rd1("tb2_DIV") = 16 Then
 
-                        str_update_sql = str_update_sql + ",J201907 =  " + rd1("tb2_J0019").ToString
+                        str_update_sql = str_update_sql + ",J201907 =  " + ToSqlLiteral(rd1("tb2_J0019"))
                     End If
 
                     If rd1("tb2_DIV") = 17 Then
 
-                        str_update_sql = str_update_sql + ",J201908 =  " + rd1("tb2_J0019").ToString
+                        str_update_sql = str_update_sql + ",J201908 =  " + ToSqlLiteral(rd1("tb2_J0019"))
                     End If
 
                     If rd1("tb2_DIV") = 18 Then
 
-                        str_update_sql = str_update_sql + ",J201909 =  " + rd1("tb2_J0019").ToString
+                        str_update_sql = str_update_sql + ",J201909 =  " + ToSqlLiteral(rd1("tb2_J0019"))
                     End If
 
                     ' The key comes from the tb1 columns of the same row, so the UPDATE hits the

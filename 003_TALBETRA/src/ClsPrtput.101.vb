@@ -200,220 +200,220 @@ Partial Public Class ClsPrtput
                         OKRECEIVEUPDATE += ",J301009 =  " & "'" + dbReader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If dbReader("tb2_DIV") = 19 Then
-                        OKRECEIVEUPDATE += ",J301101 =  " & dbReader("tb2_J0011").ToString
+                        OKRECEIVEUPDATE += ",J301101 =  " & ToSqlLiteral(dbReader("tb2_J0011"))
                     End If
                     If dbReader("tb2_DIV") = 20 Then
-                        OKRECEIVEUPDATE += ",J301102 =  " & dbReader("tb2_J0011").ToString
+                        OKRECEIVEUPDATE += ",J301102 =  " & ToSqlLiteral(dbReader("tb2_J0011"))
                     End If
                     If dbReader("tb2_DIV") = 21 Then
-                        OKRECEIVEUPDATE += ",J301103 =  " & dbReader("tb2_J0011").ToString
+                        OKRECEIVEUPDATE += ",J301103 =  " & ToSqlLiteral(dbReader("tb2_J0011"))
                     End If
                     If dbReader("tb2_DIV") = 22 Then
-                        OKRECEIVEUPDATE += ",J301104 =  " & dbReader("tb2_J0011").ToString
+                        OKRECEIVEUPDATE += ",J301104 =  " & ToSqlLiteral(dbReader("tb2_J0011"))
                     End If
                     If dbReader("tb2_DIV") = 23 Then
-                        OKRECEIVEUPDATE += ",J301105 =  " & dbReader("tb2_J0011").ToString
+                        OKRECEIVEUPDATE += ",J301105 =  " & ToSqlLiteral(dbReader("tb2_J0011"))
                     End If
                     If dbReader("tb2_DIV") = 24 Then
-                        OKRECEIVEUPDATE += ",J301106 =  " & dbReader("tb2_J0011").ToString
+                        OKRECEIVEUPDATE += ",J301106 =  " & ToSqlLiteral(dbReader("tb2_J0011"))
                     End If
                     If dbReader("tb2_DIV") = 25 Then
-                        OKRECEIVEUPDATE += ",J301107 =  " & dbReader("tb2_J0011").ToString
+                        OKRECEIVEUPDATE += ",J301107 =  " & ToSqlLiteral(dbReader("tb2_J0011"))
                     End If
                     If dbReader("tb2_DIV") = 26 Then
-                        OKRECEIVEUPDATE += ",J301108 =  " & dbReader("tb2_J0011").ToString
+                        OKRECEIVEUPDATE += ",J301108 =  " & ToSqlLiteral(dbReader("tb2_J0011"))
                     End If
                     If dbReader("tb2_DIV") = 27 Then
-                        OKRECEIVEUPDATE += ",J301109 =  " & dbReader("tb2_J0011").ToString
+                        OKRECEIVEUPDATE += ",J301109 =  " & ToSqlLiteral(dbReader("tb2_J0011"))
                     End If
                     If dbReader("tb2_DIV") = 19 Then
-                        OKRECEIVEUPDATE += ",J301201 =  " & dbReader("tb2_J0012").ToString
+                        OKRECEIVEUPDATE += ",J301201 =  " & ToSqlLiteral(dbReader("tb2_J0012"))
                     End If
                     If dbReader("tb2_DIV") = 20 Then
-                        OKRECEIVEUPDATE += ",J301202 =  " & dbReader("tb2_J0012").ToString
+                        OKRECEIVEUPDATE += ",J301202 =  " & ToSqlLiteral(dbReader("tb2_J0012"))
                     End If
                     If dbReader("tb2_DIV") = 21 Then
-                        OKRECEIVEUPDATE += ",J301203 =  " & dbReader("tb2_J0012").ToString
+                        OKRECEIVEUPDATE += ",J301203 =  " & ToSqlLiteral(dbReader("tb2_J0012"))
                     End If
                     If dbReader("tb2_DIV") = 22 Then
-                        OKRECEIVEUPDATE += ",J301204 =  " & dbReader("tb2_J0012").ToString
+                        OKRECEIVEUPDATE += ",J301204 =  " & ToSqlLiteral(dbReader("tb2_J0012"))
                     End If
                     If dbReader("tb2_DIV") = 23 Then
-                        OKRECEIVEUPDATE += ",J301205 =  " & dbReader("tb2_J0012").ToString
+                        OKRECEIVEUPDATE += ",J301205 =  " & ToSqlLiteral(dbReader("tb2_J0012"))
                     End If
                     If dbReader("tb2_DIV") = 24 Then
-                        OKRECEIVEUPDATE += ",J301206 =  " & dbReader("tb2_J0012").ToString
+                        OKRECEIVEUPDATE += ",J301206 =  " & ToSqlLiteral(dbReader("tb2_J0012"))
                     End If
                     If dbReader("tb2_DIV") = 25 Then
-                        OKRECEIVEUPDATE += ",J301207 =  " & dbReader("tb2_J0012").ToString
+                        OKRECEIVEUPDATE += ",J301207 =  " & ToSqlLiteral(dbReader("tb2_J0012"))
                     End If
                     If dbReader("tb2_DIV") = 26 Then
-                        OKRECEIVEUPDATE += ",J301208 =  " & dbReader("tb2_J0012").ToString
+                        OKRECEIVEUPDATE += ",J301208 =  " & ToSqlLiteral(dbReader("tb2_J0012"))
                     End If
                     If dbReader("tb2_DIV") = 27 Then
-                        OKRECEIVEUPDATE += ",J301209 =  " & dbReader("tb2_J0012").ToString
+                        OKRECEIVEUPDATE += ",J301209 =  " & ToSqlLiteral(dbReader("tb2_J0012"))
                     End If
                     If dbReader("tb2_DIV") = 19 Then
-                        OKRECEIVEUPDATE += ",J301301 =  " & dbReader("tb2_J0013").ToString
+                        OKRECEIVEUPDATE += ",J301301 =  " & ToSqlLiteral(dbReader("tb2_J0013"))
                     End If
                     If dbReader("tb2_DIV") = 20 Then
-                        OKRECEIVEUPDATE += ",J301302 =  " & dbReader("tb2_J0013").ToString
+                        OKRECEIVEUPDATE += ",J301302 =  " & ToSqlLiteral(dbReader("tb2_J0013"))
                     End If
                     If dbReader("tb2_DIV") = 21 Then
-                        OKRECEIVEUPDATE += ",J301303 =  " & dbReader("tb2_J0013").ToString
+                        OKRECEIVEUPDATE += ",J301303 =  " & ToSqlLiteral(dbReader("tb2_J0013"))
                     End If
                     If dbReader("tb2_DIV") = 22 Then
-                        OKRECEIVEUPDATE += ",J301304 =  " & dbReader("tb2_J0013").ToString
+                        OKRECEIVEUPDATE += ",J301304 =  " & ToSqlLiteral(dbReader("tb2_J0013"))
                     End If
                     If dbReader("tb2_DIV") = 23 Then
-                        OKRECEIVEUPDATE += ",J301305 =  " & dbReader("tb2_J0013").ToString
+                        OKRECEIVEUPDATE += ",J301305 =  " & ToSqlLiteral(dbReader("tb2_J0013"))
                     End If
                     If dbReader("tb2_DIV") = 24 Then
-                        OKRECEIVEUPDATE += ",J301306 =  " & dbReader("tb2_J0013").ToString
+                        OKRECEIVEUPDATE += ",J301306 =  " & ToSqlLiteral(dbReader("tb2_J0013"))
                     End If
                     If dbReader("tb2_DIV") = 25 Then
-                        OKRECEIVEUPDATE += ",J301307 =  " & dbReader("tb2_J0013").ToString
+                        OKRECEIVEUPDATE += ",J301307 =  " & ToSqlLiteral(dbReader("tb2_J0013"))
                     End If
                     If dbReader("tb2_DIV") = 26 Then
-                        OKRECEIVEUPDATE += ",J301308 =  " & dbReader("tb2_J0013").ToString
+                        OKRECEIVEUPDATE += ",J301308 =  " & ToSqlLiteral(dbReader("tb2_J0013"))
                     End If
                     If dbReader("tb2_DIV") = 27 Then
-                        OKRECEIVEUPDATE += ",J301309 =  " & dbReader("tb2_J0013").ToString
+                        OKRECEIVEUPDATE += ",J301309 =  " & ToSqlLiteral(dbReader("tb2_J0013"))
                     End If
                     If dbReader("tb2_DIV") = 19 Then
-                        OKRECEIVEUPDATE += ",J301401 =  " & dbReader("tb2_J0014").ToString
+                        OKRECEIVEUPDATE += ",J301401 =  " & ToSqlLiteral(dbReader("tb2_J0014"))
                     End If
                     If dbReader("tb2_DIV") = 20 Then
-                        OKRECEIVEUPDATE += ",J301402 =  " & dbReader("tb2_J0014").ToString
+                        OKRECEIVEUPDATE += ",J301402 =  " & ToSqlLiteral(dbReader("tb2_J0014"))
                     End If
                     If dbReader("tb2_DIV") = 21 Then
-                        OKRECEIVEUPDATE += ",J301403 =  " & dbReader("tb2_J0014").ToString
+                        OKRECEIVEUPDATE += ",J301403 =  " & ToSqlLiteral(dbReader("tb2_J0014"))
                     End If
                     If dbReader("tb2_DIV") = 22 Then
-                        OKRECEIVEUPDATE += ",J301404 =  " & dbReader("tb2_J0014").ToString
+                        OKRECEIVEUPDATE += ",J301404 =  " & ToSqlLiteral(dbReader("tb2_J0014"))
                     End If
                     If dbReader("tb2_DIV") = 23 Then
-                        OKRECEIVEUPDATE += ",J301405 =  " & dbReader("tb2_J0014").ToString
+                        OKRECEIVEUPDATE += ",J301405 =  " & ToSqlLiteral(dbReader("tb2_J0014"))
                     End If
                     If dbReader("tb2_DIV") = 24 Then
-                        OKRECEIVEUPDATE += ",J301406 =  " & dbReader("tb2_J0014").ToString
+                        OKRECEIVEUPDATE += ",J301406 =  " & ToSqlLiteral(dbReader("tb2_J0014"))
                     End If
                     If dbReader("tb2_DIV") = 25 Then
-                        OKRECEIVEUPDATE += ",J301407 =  " & dbReader("tb2_J0014").ToString
+                        OKRECEIVEUPDATE += ",J301407 =  " & ToSqlLiteral(dbReader("tb2_J0014"))
                     End If
                     If dbReader("tb2_DIV") = 26 Then
-                        OKRECEIVEUPDATE += ",J301408 =  " & dbReader("tb2_J0014").ToString
+                        OKRECEIVEUPDATE += ",J301408 =  " & ToSqlLiteral(dbReader("tb2_J0014"))
                     End If
                     If dbReader("tb2_DIV") = 27 Then
-                        OKRECEIVEUPDATE += ",J301409 =  " & dbReader("tb2_J0014").ToString
+                        OKRECEIVEUPDATE += ",J301409 =  " & ToSqlLiteral(dbReader("tb2_J0014"))
                     End If
                     If dbReader("tb2_DIV") = 19 Then
-                        OKRECEIVEUPDATE += ",J301501 =  " & dbReader("tb2_J0015").ToString
+                        OKRECEIVEUPDATE += ",J301501 =  " & ToSqlLiteral(dbReader("tb2_J0015"))
                     End If
                     If dbReader("tb2_DIV") = 20 Then
-                        OKRECEIVEUPDATE += ",J301502 =  " & dbReader("tb2_J0015").ToString
+                        OKRECEIVEUPDATE += ",J301502 =  " & ToSqlLiteral(dbReader("tb2_J0015"))
                     End If
                     If dbReader("tb2_DIV") = 21 Then
-                        OKRECEIVEUPDATE += ",J301503 =  " & dbReader("tb2_J0015").ToString
+                        OKRECEIVEUPDATE += ",J301503 =  " & ToSqlLiteral(dbReader("tb2_J0015"))
                     End If
                     If dbReader("tb2_DIV") = 22 Then
-                        OKRECEIVEUPDATE += ",J301504 =  " & dbReader("tb2_J0015").ToString
+                        OKRECEIVEUPDATE += ",J301504 =  " & ToSqlLiteral(dbReader("tb2_J0015"))
                     End If
                     If dbReader("tb2_DIV") = 23 Then
-                        OKRECEIVEUPDATE += ",J301505 =  " & dbReader("tb2_J0015").ToString
+                        OKRECEIVEUPDATE += ",J301505 =  " & ToSqlLiteral(dbReader("tb2_J0015"))
                     End If
                     If dbReader("tb2_DIV") = 24 Then
-                        OKRECEIVEUPDATE += ",J301506 =  " & dbReader("tb2_J0015").ToString
+                        OKRECEIVEUPDATE += ",J301506 =  " & ToSqlLiteral(dbReader("tb2_J0015"))
                     End If
                     If dbReader("tb2_DIV") = 25 Then
-                        OKRECEIVEUPDATE += ",J301507 =  " & dbReader("tb2_J0015").ToString
+                        OKRECEIVEUPDATE += ",J301507 =  " & ToSqlLiteral(dbReader("tb2_J0015"))
                     End If
                     If dbReader("tb2_DIV") = 26 Then
-                        OKRECEIVEUPDATE += ",J301508 =  " & dbReader("tb2_J0015").ToString
+                        OKRECEIVEUPDATE += ",J301508 =  " & ToSqlLiteral(dbReader("tb2_J0015"))
                     End If
                     If dbReader("tb2_DIV") = 27 Then
-                        OKRECEIVEUPDATE += ",J301509 =  " & dbReader("tb2_J0015").ToString
+                        OKRECEIVEUPDATE += ",J301509 =  " & ToSqlLiteral(dbReader("tb2_J0015"))
                     End If
                     If dbReader("tb2_DIV") = 19 Then
-                        OKRECEIVEUPDATE += ",J301701 =  " & dbReader("tb2_J0017").ToString
+                        OKRECEIVEUPDATE += ",J301701 =  " & ToSqlLiteral(dbReader("tb2_J0017"))
                     End If
                     If dbReader("tb2_DIV") = 20 Then
-                        OKRECEIVEUPDATE += ",J301702 =  " & dbReader("tb2_J0017").ToString
+                        OKRECEIVEUPDATE += ",J301702 =  " & ToSqlLiteral(dbReader("tb2_J0017"))
                     End If
                     If dbReader("tb2_DIV") = 21 Then
-                        OKRECEIVEUPDATE += ",J301703 =  " & dbReader("tb2_J0017").ToString
+                        OKRECEIVEUPDATE += ",J301703 =  " & ToSqlLiteral(dbReader("tb2_J0017"))
                     End If
                     If dbReader("tb2_DIV") = 22 Then
-                        OKRECEIVEUPDATE += ",J301704 =  " & dbReader("tb2_J0017").ToString
+                        OKRECEIVEUPDATE += ",J301704 =  " & ToSqlLiteral(dbReader("tb2_J0017"))
                     End If
                     If dbReader("tb2_DIV") = 23 Then
-                        OKRECEIVEUPDATE += ",J301705 =  " & dbReader("tb2_J0017").ToString
+                        OKRECEIVEUPDATE += ",J301705 =  " & ToSqlLiteral(dbReader("tb2_J0017"))
                     End If
                     If dbReader("tb2_DIV") = 24 Then
-                        OKRECEIVEUPDATE += ",J301706 =  " & dbReader("tb2_J0017").ToString
+                        OKRECEIVEUPDATE += ",J301706 =  " & ToSqlLiteral(dbReader("tb2_J0017"))
                     End If
                     If dbReader("tb2_DIV") = 25 Then
-                        OKRECEIVEUPDATE += ",J301707 =  " & dbReader("tb2_J0017").ToString
+                        OKRECEIVEUPDATE += ",J301707 =  " & ToSqlLiteral(dbReader("tb2_J0017"))
                     End If
                     If dbReader("tb2_DIV") = 26 Then
-                        OKRECEIVEUPDATE += ",J301708 =  " & dbReader("tb2_J0017").ToString
+                        OKRECEIVEUPDATE += ",J301708 =  " & ToSqlLiteral(dbReader("tb2_J0017"))
                     End If
                     If dbReader("tb2_DIV") = 27 Then
-                        OKRECEIVEUPDATE += ",J301709 =  " & dbReader("tb2_J0017").ToString
+                        OKRECEIVEUPDATE += ",J301709 =  " & ToSqlLiteral(dbReader("tb2_J0017"))
                     End If
                     If dbReader("tb2_DIV") = 19 Then
-                        OKRECEIVEUPDATE += ",J301801 =  " & dbReader("tb2_J0018").ToString
+                        OKRECEIVEUPDATE += ",J301801 =  " & ToSqlLiteral(dbReader("tb2_J0018"))
                     End If
                     If dbReader("tb2_DIV") = 20 Then
-                        OKRECEIVEUPDATE += ",J301802 =  " & dbReader("tb2_J0018").ToString
+                        OKRECEIVEUPDATE += ",J301802 =  " & ToSqlLiteral(dbReader("tb2_J0018"))
                     End If
                     If dbReader("tb2_DIV") = 21 Then
-                        OKRECEIVEUPDATE += ",J301803 =  " & dbReader("tb2_J0018").ToString
+                        OKRECEIVEUPDATE += ",J301803 =  " & ToSqlLiteral(dbReader("tb2_J0018"))
                     End If
                     If dbReader("tb2_DIV") = 22 Then
-                        OKRECEIVEUPDATE += ",J301804 =  " & dbReader("tb2_J0018").ToString
+                        OKRECEIVEUPDATE += ",J301804 =  " & ToSqlLiteral(dbReader("tb2_J0018"))
                     End If
                     If dbReader("tb2_DIV") = 23 Then
-                        OKRECEIVEUPDATE += ",J301805 =  " & dbReader("tb2_J0018").ToString
+                        OKRECEIVEUPDATE += ",J301805 =  " & ToSqlLiteral(dbReader("tb2_J0018"))
                     End If
                     If dbReader("tb2_DIV") = 24 Then
-                        OKRECEIVEUPDATE += ",J301806 =  " & dbReader("tb2_J0018").ToString
+                        OKRECEIVEUPDATE += ",J301806 =  " & ToSqlLiteral(dbReader("tb2_J0018"))
                     End If
                     If dbReader("tb2_DIV") = 25 Then
-                        OKRECEIVEUPDATE += ",J301807 =  " & dbReader("tb2_J0018").ToString
+                        OKRECEIVEUPDATE += ",J301807 =  " & ToSqlLiteral(dbReader("tb2_J0018"))
                     End If
                     If dbReader("tb2_DIV") = 26 Then
-                        OKRECEIVEUPDATE += ",J301808 =  " & dbReader("tb2_J0018").ToString
+                        OKRECEIVEUPDATE += ",J301808 =  " & ToSqlLiteral(dbReader("tb2_J0018"))
                     End If
                     If dbReader("tb2_DIV") = 27 Then
-                        OKRECEIVEUPDATE += ",J301809 =  " & dbReader("tb2_J0018").ToString
+                        OKRECEIVEUPDATE += ",J301809 =  " & ToSqlLiteral(dbReader("tb2_J0018"))
                     End If
                     If dbReader("tb2_DIV") = 19 Then
-                        OKRECEIVEUPDATE += ",J301901 =  " & dbReader("tb2_J0019").ToString
+                        OKRECEIVEUPDATE += ",J301901 =  " & ToSqlLiteral(dbReader("tb2_J0019"))
                     End If
                     If dbReader("tb2_DIV") = 20 Then
-                        OKRECEIVEUPDATE += ",J301902 =  " & dbReader("tb2_J0019").ToString
+                        OKRECEIVEUPDATE += ",J301902 =  " & ToSqlLiteral(dbReader("tb2_J0019"))
                     End If
                     If dbReader("tb2_DIV") = 21 Then
-                        OKRECEIVEUPDATE += ",J301903 =  " & dbReader("tb2_J0019").ToString
+                        OKRECEIVEUPDATE += ",J301903 =  " & ToSqlLiteral(dbReader("tb2_J0019"))
                     End If
                     If dbReader("tb2_DIV") = 22 Then
-                        OKRECEIVEUPDATE += ",J301904 =  " & dbReader("tb2_J0019").ToString
+                        OKRECEIVEUPDATE += ",J301904 =  " & ToSqlLiteral(dbReader("tb2_J0019"))
                     End If
                     If dbReader("tb2_DIV") = 23 Then
-                        OKRECEIVEUPDATE += ",J301905 =  " & dbReader("tb2_J0019").ToString
+                        OKRECEIVEUPDATE += ",J301905 =  " & ToSqlLiteral(dbReader("tb2_J0019"))
                     End If
                     If dbReader("tb2_DIV") = 24 Then
-                        OKRECEIVEUPDATE += ",J301906 =  " & dbReader("tb2_J0019").ToString
+                        OKRECEIVEUPDATE += ",J301906 =  " & ToSqlLiteral(dbReader("tb2_J0019"))
                     End If
                     If dbReader("tb2_DIV") = 25 Then
-                        OKRECEIVEUPDATE += ",J301907 =  " & dbReader("tb2_J0019").ToString
+                        OKRECEIVEUPDATE += ",J301907 =  " & ToSqlLiteral(dbReader("tb2_J0019"))
                     End If
                     If dbReader("tb2_DIV") = 26 Then
-                        OKRECEIVEUPDATE += ",J301908 =  " & dbReader("tb2_J0019").ToString
+                        OKRECEIVEUPDATE += ",J301908 =  " & ToSqlLiteral(dbReader("tb2_J0019"))
                     End If
                     If dbReader("tb2_DIV") = 27 Then
-                        OKRECEIVEUPDATE += ",J301909 =  " & dbReader("tb2_J0019").ToString
+                        OKRECEIVEUPDATE += ",J301909 =  " & ToSqlLiteral(dbReader("tb2_J0019"))
                     End If
 
                     OKRECEIVEUPDATE += " where NENDO = '" & dbReader("tb1_NENDO").ToString.Replace("'", "''") & "'" & _

@@ -255,259 +255,258 @@ Partial Public Class ClsPrtput
                     End If
 
                     ' From J0011 on, the values are inserted without quotes, so each value's
-                    ' ToString text must be a valid SQL literal for its column. A DBNull renders
-                    ' as empty text, which leaves the assignment with no value. The UPDATE then
-                    ' fails and surfaces as a J07036FS5 exception.
+                    ' ToString text must be a valid SQL literal for its column. A DBNull is
+                    ' written as NULL.
                     If rd("tb2_DIV") = 1 Then
-                        StrSQL += ",J101101 =  " & rd("tb2_J0011").ToString
+                        StrSQL += ",J101101 =  " & ToSqlLiteral(rd("tb2_J0011"))
                     End If
                     If rd("tb2_DIV") = 2 Then
-                        StrSQL += ",J101102 =  " & rd("tb2_J0011").ToString
+                        StrSQL += ",J101102 =  " & ToSqlLiteral(rd("tb2_J0011"))
                     End If
                     If rd("tb2_DIV") = 3 Then
-                        StrSQL += ",J101103 =  " & rd("tb2_J0011").ToString
+                        StrSQL += ",J101103 =  " & ToSqlLiteral(rd("tb2_J0011"))
                     End If
                     If rd("tb2_DIV") = 4 Then
-                        StrSQL += ",J101104 =  " & rd("tb2_J0011").ToString
+                        StrSQL += ",J101104 =  " & ToSqlLiteral(rd("tb2_J0011"))
                     End If
                     If rd("tb2_DIV") = 5 Then
-                        StrSQL += ",J101105 =  " & rd("tb2_J0011").ToString
+                        StrSQL += ",J101105 =  " & ToSqlLiteral(rd("tb2_J0011"))
                     End If
                     If rd("tb2_DIV") = 6 Then
-                        StrSQL += ",J101106 =  " & rd("tb2_J0011").ToString
+                        StrSQL += ",J101106 =  " & ToSqlLiteral(rd("tb2_J0011"))
                     End If
                     If rd("tb2_DIV") = 7 Then
-                        StrSQL += ",J101107 =  " & rd("tb2_J0011").ToString
+                        StrSQL += ",J101107 =  " & ToSqlLiteral(rd("tb2_J0011"))
                     End If
                     If rd("tb2_DIV") = 8 Then
-                        StrSQL += ",J101108 =  " & rd("tb2_J0011").ToString
+                        StrSQL += ",J101108 =  " & ToSqlLiteral(rd("tb2_J0011"))
                     End If
                     If rd("tb2_DIV") = 9 Then
-                        StrSQL += ",J101109 =  " & rd("tb2_J0011").ToString
+                        StrSQL += ",J101109 =  " & ToSqlLiteral(rd("tb2_J0011"))
                     End If
 
                     If rd("tb2_DIV") = 1 Then
-                        StrSQL += ",J101201 =  " & rd("tb2_J0012").ToString
+                        StrSQL += ",J101201 =  " & ToSqlLiteral(rd("tb2_J0012"))
                     End If
                     If rd("tb2_DIV") = 2 Then
-                        StrSQL += ",J101202 =  " & rd("tb2_J0012").ToString
+                        StrSQL += ",J101202 =  " & ToSqlLiteral(rd("tb2_J0012"))
                     End If
                     If rd("tb2_DIV") = 3 Then
-                        StrSQL += ",J101203 =  " & rd("tb2_J0012").ToString
+                        StrSQL += ",J101203 =  " & ToSqlLiteral(rd("tb2_J0012"))
                     End If
                     If rd("tb2_DIV") = 4 Then
-                        StrSQL += ",J101204 =  " & rd("tb2_J0012").ToString
+                        StrSQL += ",J101204 =  " & ToSqlLiteral(rd("tb2_J0012"))
                     End If
                     If rd("tb2_DIV") = 5 Then
-                        StrSQL += ",J101205 =  " & rd("tb2_J0012").ToString
+                        StrSQL += ",J101205 =  " & ToSqlLiteral(rd("tb2_J0012"))
                     End If
                     If rd("tb2_DIV") = 6 Then
-                        StrSQL += ",J101206 =  " & rd("tb2_J0012").ToString
+                        StrSQL += ",J101206 =  " & ToSqlLiteral(rd("tb2_J0012"))
                     End If
                     If rd("tb2_DIV") = 7 Then
-                        StrSQL += ",J101207 =  " & rd("tb2_J0012").ToString
+                        StrSQL += ",J101207 =  " & ToSqlLiteral(rd("tb2_J0012"))
                     End If
                     If rd("tb2_DIV") = 8 Then
-                        StrSQL += ",J101208 =  " & rd("tb2_J0012").ToString
+                        StrSQL += ",J101208 =  " & ToSqlLiteral(rd("tb2_J0012"))
                     End If
                     If rd("tb2_DIV") = 9 Then
-                        StrSQL += ",J101209 =  " & rd("tb2_J0012").ToString
+                        StrSQL += ",J101209 =  " & ToSqlLiteral(rd("tb2_J0012"))
                     End If
 
                     If rd("tb2_DIV") = 1 Then
-                        StrSQL += ",J101301 =  " & rd("tb2_J0013").ToString
+                        StrSQL += ",J101301 =  " & ToSqlLiteral(rd("tb2_J0013"))
                     End If
                     If rd("tb2_DIV") = 2 Then
-                        StrSQL += ",J101302 =  " & rd("tb2_J0013").ToString
+                        StrSQL += ",J101302 =  " & ToSqlLiteral(rd("tb2_J0013"))
                     End If
                     If rd("tb2_DIV") = 3 Then
-                        StrSQL += ",J101303 =  " & rd("tb2_J0013").ToString
+                        StrSQL += ",J101303 =  " & ToSqlLiteral(rd("tb2_J0013"))
                     End If
                     If rd("tb2_DIV") = 4 Then
-                        StrSQL += ",J101304 =  " & rd("tb2_J0013").ToString
+                        StrSQL += ",J101304 =  " & ToSqlLiteral(rd("tb2_J0013"))
                     End If
                     If rd("tb2_DIV") = 5 Then
-                        StrSQL += ",J101305 =  " & rd("tb2_J0013").ToString
+                        StrSQL += ",J101305 =  " & ToSqlLiteral(rd("tb2_J0013"))
                     End If
                     If rd("tb2_DIV") = 6 Then
-                        StrSQL += ",J101306 =  " & rd("tb2_J0013").ToString
+                        StrSQL += ",J101306 =  " & ToSqlLiteral(rd("tb2_J0013"))
                     End If
                     If rd("tb2_DIV") = 7 Then
-                        StrSQL += ",J101307 =  " & rd("tb2_J0013").ToString
+                        StrSQL += ",J101307 =  " & ToSqlLiteral(rd("tb2_J0013"))
                     End If
                     If rd("tb2_DIV") = 8 Then
-                        StrSQL += ",J101308 =  " & rd("tb2_J0013").ToString
+                        StrSQL += ",J101308 =  " & ToSqlLiteral(rd("tb2_J0013"))
                     End If
                     If rd("tb2_DIV") = 9 Then
-                        StrSQL += ",J101309 =  " & rd("tb2_J0013").ToString
+                        StrSQL += ",J101309 =  " & ToSqlLiteral(rd("tb2_J0013"))
                     End If
 
                     If rd("tb2_DIV") = 1 Then
-                        StrSQL += ",J101401 =  " & rd("tb2_J0014").ToString
+                        StrSQL += ",J101401 =  " & ToSqlLiteral(rd("tb2_J0014"))
                     End If
                     If rd("tb2_DIV") = 2 Then
-                        StrSQL += ",J101402 =  " & rd("tb2_J0014").ToString
+                        StrSQL += ",J101402 =  " & ToSqlLiteral(rd("tb2_J0014"))
                     End If
                     If rd("tb2_DIV") = 3 Then
-                        StrSQL += ",J101403 =  " & rd("tb2_J0014").ToString
+                        StrSQL += ",J101403 =  " & ToSqlLiteral(rd("tb2_J0014"))
                     End If
                     If rd("tb2_DIV") = 4 Then
-                        StrSQL += ",J101404 =  " & rd("tb2_J0014").ToString
+                        StrSQL += ",J101404 =  " & ToSqlLiteral(rd("tb2_J0014"))
                     End If
                     If rd("tb2_DIV") = 5 Then
-                        StrSQL += ",J101405 =  " & rd("tb2_J0014").ToString
+                        StrSQL += ",J101405 =  " & ToSqlLiteral(rd("tb2_J0014"))
                     End If
                     If rd("tb2_DIV") = 6 Then
-                        StrSQL += ",J101406 =  " & rd("tb2_J0014").ToString
+                        StrSQL += ",J101406 =  " & ToSqlLiteral(rd("tb2_J0014"))
                     End If
                     If rd("tb2_DIV") = 7 Then
-                        StrSQL += ",J101407 =  " & rd("tb2_J0014").ToString
+                        StrSQL += ",J101407 =  " & ToSqlLiteral(rd("tb2_J0014"))
                     End If
                     If rd("tb2_DIV") = 8 Then
-                        StrSQL += ",J101408 =  " & rd("tb2_J0014").ToString
+                        StrSQL += ",J101408 =  " & ToSqlLiteral(rd("tb2_J0014"))
                     End If
                     If rd("tb2_DIV") = 9 Then
-                        StrSQL += ",J101409 =  " & rd("tb2_J0014").ToString
+                        StrSQL += ",J101409 =  " & ToSqlLiteral(rd("tb2_J0014"))
                     End If
 
                     If rd("tb2_DIV") = 1 Then
-                        StrSQL += ",J101501 =  " & rd("tb2_J0015").ToString
+                        StrSQL += ",J101501 =  " & ToSqlLiteral(rd("tb2_J0015"))
                     End If
                     If rd("tb2_DIV") = 2 Then
-                        StrSQL += ",J101502 =  " & rd("tb2_J0015").ToString
+                        StrSQL += ",J101502 =  " & ToSqlLiteral(rd("tb2_J0015"))
                     End If
                     If rd("tb2_DIV") = 3 Then
-                        StrSQL += ",J101503 =  " & rd("tb2_J0015").ToString
+                        StrSQL += ",J101503 =  " & ToSqlLiteral(rd("tb2_J0015"))
                     End If
                     If rd("tb2_DIV") = 4 Then
-                        StrSQL += ",J101504 =  " & rd("tb2_J0015").ToString
+                        StrSQL += ",J101504 =  " & ToSqlLiteral(rd("tb2_J0015"))
                     End If
                     If rd("tb2_DIV") = 5 Then
-                        StrSQL += ",J101505 =  " & rd("tb2_J0015").ToString
+                        StrSQL += ",J101505 =  " & ToSqlLiteral(rd("tb2_J0015"))
                     End If
                     If rd("tb2_DIV") = 6 Then
-                        StrSQL += ",J101506 =  " & rd("tb2_J0015").ToString
+                        StrSQL += ",J101506 =  " & ToSqlLiteral(rd("tb2_J0015"))
                     End If
                     If rd("tb2_DIV") = 7 Then
-                        StrSQL += ",J101507 =  " & rd("tb2_J0015").ToString
+                        StrSQL += ",J101507 =  " & ToSqlLiteral(rd("tb2_J0015"))
                     End If
                     If rd("tb2_DIV") = 8 Then
-                        StrSQL += ",J101508 =  " & rd("tb2_J0015").ToString
+                        StrSQL += ",J101508 =  " & ToSqlLiteral(rd("tb2_J0015"))
                     End If
                     If rd("tb2_DIV") = 9 Then
-                        StrSQL += ",J101509 =  " & rd("tb2_J0015").ToString
+                        StrSQL += ",J101509 =  " & ToSqlLiteral(rd("tb2_J0015"))
                     End If
 
                     If rd("tb2_DIV") = 1 Then
-                        StrSQL += ",J101601 =  " & rd("tb2_J0016").ToString
+                        StrSQL += ",J101601 =  " & ToSqlLiteral(rd("tb2_J0016"))
                     End If
                     If rd("tb2_DIV") = 2 Then
-                        StrSQL += ",J101602 =  " & rd("tb2_J0016").ToString
+                        StrSQL += ",J101602 =  " & ToSqlLiteral(rd("tb2_J0016"))
                     End If
                     If rd("tb2_DIV") = 3 Then
-                        StrSQL += ",J101603 =  " & rd("tb2_J0016").ToString
+                        StrSQL += ",J101603 =  " & ToSqlLiteral(rd("tb2_J0016"))
                     End If
                     If rd("tb2_DIV") = 4 Then
-                        StrSQL += ",J101604 =  " & rd("tb2_J0016").ToString
+                        StrSQL += ",J101604 =  " & ToSqlLiteral(rd("tb2_J0016"))
                     End If
                     If rd("tb2_DIV") = 5 Then
-                        StrSQL += ",J101605 =  " & rd("tb2_J0016").ToString
+                        StrSQL += ",J101605 =  " & ToSqlLiteral(rd("tb2_J0016"))
                     End If
                     If rd("tb2_DIV") = 6 Then
-                        StrSQL += ",J101606 =  " & rd("tb2_J0016").ToString
+                        StrSQL += ",J101606 =  " & ToSqlLiteral(rd("tb2_J0016"))
                     End If
                     If rd("tb2_DIV") = 7 Then
-                        StrSQL += ",J101607 =  " & rd("tb2_J0016").ToString
+                        StrSQL += ",J101607 =  " & ToSqlLiteral(rd("tb2_J0016"))
                     End If
                     If rd("tb2_DIV") = 8 Then
-                        StrSQL += ",J101608 =  " & rd("tb2_J0016").ToString
+                        StrSQL += ",J101608 =  " & ToSqlLiteral(rd("tb2_J0016"))
                     End If
                     If rd("tb2_DIV") = 9 Then
-                        StrSQL += ",J101609 =  " & rd("tb2_J0016").ToString
+                        StrSQL += ",J101609 =  " & ToSqlLiteral(rd("tb2_J0016"))
                     End If
 
                     If rd("tb2_DIV") = 1 Then
-                        StrSQL += ",J101701 =  " & rd("tb2_J0017").ToString
+                        StrSQL += ",J101701 =  " & ToSqlLiteral(rd("tb2_J0017"))
                     End If
                     If rd("tb2_DIV") = 2 Then
-                        StrSQL += ",J101702 =  " & rd("tb2_J0017").ToString
+                        StrSQL += ",J101702 =  " & ToSqlLiteral(rd("tb2_J0017"))
                     End If
                     If rd("tb2_DIV") = 3 Then
-                        StrSQL += ",J101703 =  " & rd("tb2_J0017").ToString
+                        StrSQL += ",J101703 =  " & ToSqlLiteral(rd("tb2_J0017"))
                     End If
                     If rd("tb2_DIV") = 4 Then
-                        StrSQL += ",J101704 =  " & rd("tb2_J0017").ToString
+                        StrSQL += ",J101704 =  " & ToSqlLiteral(rd("tb2_J0017"))
                     End If
                     If rd("tb2_DIV") = 5 Then
-                        StrSQL += ",J101705 =  " & rd("tb2_J0017").ToString
+                        StrSQL += ",J101705 =  " & ToSqlLiteral(rd("tb2_J0017"))
                     End If
                     If rd("tb2_DIV") = 6 Then
-                        StrSQL += ",J101706 =  " & rd("tb2_J0017").ToString
+                        StrSQL += ",J101706 =  " & ToSqlLiteral(rd("tb2_J0017"))
                     End If
                     If rd("tb2_DIV") = 7 Then
-                        StrSQL += ",J101707 =  " & rd("tb2_J0017").ToString
+                        StrSQL += ",J101707 =  " & ToSqlLiteral(rd("tb2_J0017"))
                     End If
                     If rd("tb2_DIV") = 8 Then
-                        StrSQL += ",J101708 =  " & rd("tb2_J0017").ToString
+                        StrSQL += ",J101708 =  " & ToSqlLiteral(rd("tb2_J0017"))
                     End If
                     If rd("tb2_DIV") = 9 Then
-                        StrSQL += ",J101709 =  " & rd("tb2_J0017").ToString
+                        StrSQL += ",J101709 =  " & ToSqlLiteral(rd("tb2_J0017"))
                     End If
 
                     If rd("tb2_DIV") = 1 Then
-                        StrSQL += ",J101801 =  " & rd("tb2_J0018").ToString
+                        StrSQL += ",J101801 =  " & ToSqlLiteral(rd("tb2_J0018"))
                     End If
                     If rd("tb2_DIV") = 2 Then
-                        StrSQL += ",J101802 =  " & rd("tb2_J0018").ToString
+                        StrSQL += ",J101802 =  " & ToSqlLiteral(rd("tb2_J0018"))
                     End If
                     If rd("tb2_DIV") = 3 Then
-                        StrSQL += ",J101803 =  " & rd("tb2_J0018").ToString
+                        StrSQL += ",J101803 =  " & ToSqlLiteral(rd("tb2_J0018"))
                     End If
                     If rd("tb2_DIV") = 4 Then
-                        StrSQL += ",J101804 =  " & rd("tb2_J0018").ToString
+                        StrSQL += ",J101804 =  " & ToSqlLiteral(rd("tb2_J0018"))
                     End If
                     If rd("tb2_DIV") = 5 Then
-                        StrSQL += ",J101805 =  " & rd("tb2_J0018").ToString
+                        StrSQL += ",J101805 =  " & ToSqlLiteral(rd("tb2_J0018"))
                     End If
                     If rd("tb2_DIV") = 6 Then
-                        StrSQL += ",J101806 =  " & rd("tb2_J0018").ToString
+                        StrSQL += ",J101806 =  " & ToSqlLiteral(rd("tb2_J0018"))
                     End If
                     If rd("tb2_DIV") = 7 Then
-                        StrSQL += ",J101807 =  " & rd("tb2_J0018").ToString
+                        StrSQL += ",J101807 =  " & ToSqlLiteral(rd("tb2_J0018"))
                     End If
                     If rd("tb2_DIV") = 8 Then
-                        StrSQL += ",J101808 =  " & rd("tb2_J0018").ToString
+                        StrSQL += ",J101808 =  " & ToSqlLiteral(rd("tb2_J0018"))
                     End If
                     If rd("tb2_DIV") = 9 Then
-                        StrSQL += ",J101809 =  " & rd("tb2_J0018").ToString
+                        StrSQL += ",J101809 =  " & ToSqlLiteral(rd("tb2_J0018"))
                     End If
 
                     If rd("tb2_DIV") = 1 Then
-                        StrSQL += ",J101901 =  " & rd("tb2_J0019").ToString
+                        StrSQL += ",J101901 =  " & ToSqlLiteral(rd("tb2_J0019"))
                     End If
                     If rd("tb2_DIV") = 2 Then
-                        StrSQL += ",J101902 =  " & rd("tb2_J0019").ToString
+                        StrSQL += ",J101902 =  " & ToSqlLiteral(rd("tb2_J0019"))
                     End If
                     If rd("tb2_DIV") = 3 Then
-                        StrSQL += ",J101903 =  " & rd("tb2_J0019").ToString
+                        StrSQL += ",J101903 =  " & ToSqlLiteral(rd("tb2_J0019"))
                     End If
                     If rd("tb2_DIV") = 4 Then
-                        StrSQL += ",J101904 =  " & rd("tb2_J0019").ToString
+                        StrSQL += ",J101904 =  " & ToSqlLiteral(rd("tb2_J0019"))
                     End If
                     If rd("tb2_DIV") = 5 Then
-                        StrSQL += ",J101905 =  " & rd("tb2_J0019").ToString
+                        StrSQL += ",J101905 =  " & ToSqlLiteral(rd("tb2_J0019"))
                     End If
                     If rd("tb2_DIV") = 6 Then
-                        StrSQL += ",J101906 =  " & rd("tb2_J0019").ToString
+                        StrSQL += ",J101906 =  " & ToSqlLiteral(rd("tb2_J0019"))
                     End If
                     If rd("tb2_DIV") = 7 Then
-                        StrSQL += ",J101907 =  " & rd("tb2_J0019").ToString
+                        StrSQL += ",J101907 =  " & ToSqlLiteral(rd("tb2_J0019"))
                     End If
                     If rd("tb2_DIV") = 8 Then
-                        StrSQL += ",J101908 =  " & rd("tb2_J0019").ToString
+                        StrSQL += ",J101908 =  " & ToSqlLiteral(rd("tb2_J0019"))
                     End If
                     If rd("tb2_DIV") = 9 Then
-                        StrSQL += ",J101909 =  " & rd("tb2_J0019").ToString
+                        StrSQL += ",J101909 =  " & ToSqlLiteral(rd("tb2_J0019"))
                     End If
 
                     ' The key comes from the joined tb1 row, so each DIV row for the same
