@@ -73,6 +73,7 @@ Partial Public Class ClsPrtput
             wRDR.Dispose()
 
         Catch ex As Exception
+            If wRDR IsNot Nothing Then wRDR.Dispose()
             Throw New Exception("Refer " & ex.Message, ex)
         End Try
 
@@ -104,11 +105,12 @@ Partial Public Class ClsPrtput
             wRDR = db.ExecuteSql2(wSQL, -1)
             If wRDR.HasRows = True Then
                 wRDR.Read()
-                wRtn = wRDR(0)
+                If Not wRDR.IsDBNull(0) Then wRtn = wRDR(0)
             End If
 
             wRDR.Dispose()
         Catch ex As Exception
+            If wRDR IsNot Nothing Then wRDR.Dispose()
             Throw New Exception("Refer2 " & ex.Message, ex)
         End Try
 
@@ -263,6 +265,7 @@ Partial Public Class ClsPrtput
         Catch ex As Exception
             Throw New Exception("GetWareki " & ex.Message, ex)
         Finally
+            If wRDR IsNot Nothing Then wRDR.Dispose()
         End Try
 
         Return wRtn
@@ -291,6 +294,7 @@ Partial Public Class ClsPrtput
         Catch ex As Exception
             Throw New Exception("GetSeireki " & ex.Message, ex)
         Finally
+            If wRDR IsNot Nothing Then wRDR.Dispose()
         End Try
 
         Return wRtn
