@@ -254,7 +254,9 @@ Partial Public Class ClsPrtput
                     End If
 
                     ' From here on each value goes in unquoted as its ToString text. That text
-                    ' must therefore read as a numeric SQL literal.
+                    ' must therefore read as a numeric SQL literal, and the empty text of a NULL
+                    ' is turned into NULL before the WHERE clause is added.
+                    Dim intNumStart As Integer = strUPDATE.Length
                     If dr("tb2_DIV") = 46 Then
                         strUPDATE &= ",J401101 =  " + dr("tb2_J0011").ToString
                     End If
@@ -628,6 +630,8 @@ Partial Public Class ClsPrtput
                     End If
                     ' 20180514 資料作成 E N D
 
+                    Dim strNum As String = (strUPDATE.Substring(intNumStart) & ",").Replace("=  ,", "=  NULL,")
+                    strUPDATE = strUPDATE.Substring(0, intNumStart) & strNum.Substring(0, strNum.Length - 1)
                     strUPDATE &= " where NENDO = '" & dr("tb1_NENDO").ToString.Replace("'", "''") & "'"
                     strUPDATE &= " and TCD = " & dr("tb1_TCD")
                     strUPDATE &= " and HCD = " & dr("tb1_HCD") & ";"
