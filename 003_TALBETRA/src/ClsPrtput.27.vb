@@ -250,6 +250,7 @@ Partial Public Class ClsPrtput
                     If obj5("tb2_DIV") = 60 Then
                         strSQL2 += ",J401015 =  " & J07016FS8Quote(obj5("tb2_J0010"))
                     End If
+                    Dim nullPos As Integer = strSQL2.Length
                     ' From J0011 on, values are appended bare through ToString rather than quoted.
                     ' The source columns must therefore render as numeric SQL literals. The blocks
                     ' follow one pattern: source J001k goes to J401k plus the DIV suffix.
@@ -620,6 +621,9 @@ Partial Public Class ClsPrtput
                     ' equal to tb2's keys, so the update lands on the record that supplied the
                     ' row. TCD and HCD are appended unquoted, so they must be numeric. NENDO goes
                     ' through the same quoting as in the select.
+                    ' A null figure renders as empty text after "=  ", so such an assignment is
+                    ' given NULL as its value.
+                    strSQL2 = strSQL2.Substring(0, nullPos) & (strSQL2.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     strSQL2 += " where NENDO = " & J07016FS8Quote(obj5("tb1_NENDO")) & " and TCD = " & obj5("tb1_TCD") & " and HCD = " & obj5("tb1_HCD") & ";"
                     ' Each UPDATE runs as soon as its row is read, while obj5 is still open. This
                     ' function neither begins nor rolls back a transaction. If a later row fails,
