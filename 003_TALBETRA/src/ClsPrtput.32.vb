@@ -221,6 +221,7 @@ Partial Public Class ClsPrtput
                     If dr("tb2_DIV") = 59 Then strupd += ",J401014 = " & " " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     If dr("tb2_DIV") = 60 Then strupd += ",J401015 = " & " " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
 
+                    Dim nullPos As Integer = strupd.Length
                     ' From here on the source value goes in as its unquoted ToString form, so it
                     ' must render as a literal the database accepts for the target column.
                     If dr("tb2_DIV") = 46 Then strupd += ",J401101 = " & " " & dr("tb2_J0011").ToString() & ""
@@ -354,6 +355,8 @@ Partial Public Class ClsPrtput
                     If dr("tb2_DIV") = 58 Then strupd += ",J401913 = " & " " & dr("tb2_J0019").ToString() & ""
                     If dr("tb2_DIV") = 59 Then strupd += ",J401914 = " & " " & dr("tb2_J0019").ToString() & ""
                     If dr("tb2_DIV") = 60 Then strupd += ",J401915 = " & " " & dr("tb2_J0019").ToString() & ""
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    strupd = strupd.Substring(0, nullPos) & (strupd.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
 
                     ' The key is taken from the tb1 side of the join, with NENDO quoted and TCD
                     ' and HCD unquoted, as in the select above. One statement therefore touches at
