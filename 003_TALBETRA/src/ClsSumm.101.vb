@@ -264,6 +264,9 @@ Partial Public Class ClsSumm
             If Reader IsNot Nothing Then
                 Reader.Dispose()
             End If
+            If Reader2 IsNot Nothing Then
+                Reader2.Dispose()
+            End If
         End Try
     End Function
 End Class
