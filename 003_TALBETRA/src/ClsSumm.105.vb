@@ -215,6 +215,7 @@ Partial Public Class ClsSumm
             ' already run for earlier rows stay saved.
             Throw New Exception("JB62集35 " & ex.Message, ex)
         Finally
+            If myDr2 IsNot Nothing Then myDr2.Dispose()
             If myDr IsNot Nothing Then myDr.Dispose()
         End Try
 
