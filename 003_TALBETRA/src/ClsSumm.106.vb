@@ -246,6 +246,9 @@ Partial Public Class ClsSumm
             ' the inner exception.
             Throw New Exception("JB62集4 " & ex.Message, ex)
         Finally
+            If dblist_upd IsNot Nothing Then
+                dblist_upd.Dispose()  '(SQLクローズ)
+            End If
             If dblist_tb1 IsNot Nothing Then
                 dblist_tb1.Dispose()  '(SQLクローズ)
             End If
