@@ -222,6 +222,7 @@ Partial Public Class ClsSumm
             ' InnerException.
             Throw New Exception("JB62集6 " & ex.Message, ex)
         Finally
+            If dr2 IsNot Nothing Then dr2.Dispose()
             If dr IsNot Nothing Then dr.Dispose()
 
         End Try
