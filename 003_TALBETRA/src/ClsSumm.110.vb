@@ -301,8 +301,11 @@ Partial Public Class ClsSumm
             ' the inner exception.
             Throw New Exception("JB62集7 " & ex.Message, ex)
         Finally
-            ' Only the outer reader is closed here; the inner reader is closed at the end of each
-            ' pass.
+            ' The inner reader is closed at the end of each pass, and again here in case a pass
+            ' did not finish.
+            If rs2 IsNot Nothing Then
+                rs2.Dispose()
+            End If
             If rs IsNot Nothing Then
                 rs.Dispose()
             End If
