@@ -221,6 +221,7 @@ Partial Public Class ClsSumm
             Throw New Exception("JB62集8 " & ex.Message, ex)
         Finally
             ' The outer reader is disposed on both success and failure.
+            If vdbr IsNot Nothing Then vdbr.Dispose()
             If strdbr IsNot Nothing Then strdbr.Dispose()
         End Try
         Return ret
