@@ -83,6 +83,9 @@ Partial Public Class ClsSumm
         Catch ex As Exception
             Throw New Exception("JB82集3 " & ex.Message, ex)
         Finally
+            If myReader1Sub IsNot Nothing Then
+                myReader1Sub.Dispose()
+            End If
             If myReader1 IsNot Nothing Then
                 myReader1.Dispose()
             End If
@@ -170,11 +173,14 @@ Partial Public Class ClsSumm
                     strRtn = ""
                 End If
             End If
-            myReader.Dispose()
 
         Catch ex As Exception
             Throw New Exception("Refer " & ex.Message, ex)
 
+        Finally
+            If myReader IsNot Nothing Then
+                myReader.Dispose()
+            End If
         End Try
 
         Refer = strRtn
@@ -210,7 +216,9 @@ Partial Public Class ClsSumm
             If myReader.HasRows Then
                 '行あり
                 myReader.Read()
-                decRtn = myReader(0)
+                If Not myReader.IsDBNull(0) Then
+                    decRtn = myReader(0)
+                End If
 
             End If
             myReader.Dispose()
