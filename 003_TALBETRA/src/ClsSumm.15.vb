@@ -25,9 +25,9 @@ Partial Public Class ClsSumm
 
         Dim StrSql As String
         Dim Sqlw As String = "delete from JISY0922公"
-        ' This deletes the row keyed by the caller's insurer number, while the insert below always
-        ' writes HCD 999. The old summary row is replaced only when gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ is 999.
-        Sqlw &= " where nendo = '" & gﾈﾝﾄﾞ & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " and hcd = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & ";"
+        ' This deletes the existing summary row, HCD 999, which the insert below always writes
+        ' again.
+        Sqlw &= " where nendo = '" & gﾈﾝﾄﾞ & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " and hcd = " & 999 & ";"
 
         ' Every summed column gets a tb1_ alias that is read back by name below. A new figure has
         ' to be added here, to the reader block and to both halves of the insert.
