@@ -27,10 +27,10 @@ Partial Public Class ClsSumm
         Dim W1_SQL As String
         Dim W2_SQL As String
 
-        ' Removes the earlier record for this year, prefecture and insurer code before a new one
-        ' is inserted.
+        ' Removes the earlier combined record (HCD 999) for this year and prefecture before a new
+        ' one is inserted.
         strSQL = "delete from JISY0813公"
-        strSQL = strSQL & " where nendo = '" & gﾈﾝﾄﾞ & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString() & " and hcd = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & ";"
+        strSQL = strSQL & " where nendo = '" & gﾈﾝﾄﾞ & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString() & " and hcd = " & 999 & ";"
 
         W1_SQL = "select "
         W1_SQL = W1_SQL & " NENDO as tb1_NENDO "
@@ -142,14 +142,12 @@ Partial Public Class ClsSumm
                   " group by nendo, tcd;"
 
         Try
-            ' The delete runs first, as its own statement. Whatever the select and insert then do,
-            ' the previous record for this year, prefecture and insurer code is already gone.
-            db.ExecuteSql(strSQL)
-
+            ' The delete runs as its own statement only after the sums have been read, so a
+            ' failure while reading them leaves the previous combined record in place.
             odr = db.ExecuteSql2(W1_SQL)
 
             ' NENDO and TCD are both fixed by the where clause, so the grouped query yields one
-            ' row or none. With none, nothing is inserted, but the delete above has already run
+            ' row or none. With none, nothing is inserted, but the delete below still runs
             ' and the method still returns True.
             If odr.HasRows Then
                 odr.Read()
@@ -561,8 +559,11 @@ Partial Public Class ClsSumm
                 W2_SQL = W2_SQL & ");"
 
 
+                db.ExecuteSql(strSQL)
                 Call db.ExecuteSql(W2_SQL)
 
+            Else
+                db.ExecuteSql(strSQL)
             End If
 
             J07031公集1 = True
