@@ -17,11 +17,11 @@ Partial Public Class ClsSumm
         Dim strTbl1 As String
         Dim strIns1 As String
 
-        ' The delete is keyed on gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, but the row inserted below always has HCD 999. A
-        ' rerun therefore replaces the previous summary only when gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ is 999. DIV is not
-        ' in the filter, so rows of every DIV for this year, TCD and HCD are removed.
+        ' The delete is keyed on HCD 999, the value the row inserted below always has, so a
+        ' rerun replaces the previous summary. DIV is in the filter, so only rows of gdiv for
+        ' this year and TCD are removed.
         Dim lskey = "delete from JISY0824公"
-        lskey = lskey & " where nendo = '" & gﾈﾝﾄﾞ & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString() & " and hcd = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & ";"
+        lskey = lskey & " where nendo = '" & gﾈﾝﾄﾞ & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString() & " and hcd = " & 999 & " and div = " & gdiv & ";"
 
         strTbl1 = "select "
         strTbl1 = strTbl1 & " NENDO as tb1_NENDO "
