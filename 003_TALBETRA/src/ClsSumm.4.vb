@@ -100,7 +100,8 @@ Partial Public Class ClsSumm
         Catch ex As Exception
             Throw New Exception("J0600B公集2 " & ex.Message, ex)
         Finally
-            ' The outer reader is released on both success and failure.
+            ' The outer and inner readers are released on both success and failure.
+            If dt_PKSEQ IsNot Nothing Then dt_PKSEQ.Dispose()
             If dt IsNot Nothing Then dt.Dispose()
         End Try
 
