@@ -28,9 +28,9 @@ Partial Public Class ClsSumm
 
         wkstr = "delete from JBNG"
 
-        ' This delete matches hcd to gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ and does not filter on div. The row inserted
-        ' below has HCD 999, so this delete removes it only when gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ is 999.
-        wkstr &= " where nendo = '" & gﾈﾝﾄﾞ & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString() & " and hcd = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & ";"
+        ' This delete matches hcd 999, the summary row inserted below, and does not filter on
+        ' div.
+        wkstr &= " where nendo = '" & gﾈﾝﾄﾞ & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString() & " and hcd = " & 999 & ";"
 
         ' sum集計(SQL)
 
