@@ -29,7 +29,7 @@ Partial Public Class ClsSumm
         JBC11_DATE = gﾈﾝﾄﾞ.ToString("yyyy") & "000000" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString("d2") & "00003"
 
         strSQL3 = "delete from JBNC11"
-        strSQL3 += " where nendo = '" & gﾈﾝﾄﾞ & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString() + " and hcd = 000;"
+        strSQL3 += " where nendo = '" & gﾈﾝﾄﾞ & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString() + " and hcd = 000 and div = " & strDIV & ";"
 
         ' データ取得
         strSQL = "select "
