@@ -121,8 +121,6 @@ Partial Public Class ClsSumm
 
         Try
 
-            ' This delete is not undone if a later step throws.
-            db.ExecuteSql(upd_sql)
             tblreader = db.ExecuteSql2(sql)
             ' With no matching offices, nothing is inserted. The old total is still deleted, and
             ' the function returns True.
@@ -285,8 +283,12 @@ Partial Public Class ClsSumm
 
                 ins_sql = ins_sql & ");"
 
+                ' The old total is deleted only after every figure has been read and the insert built.
+                db.ExecuteSql(upd_sql)
                 db.ExecuteSql(ins_sql)
 
+            Else
+                db.ExecuteSql(upd_sql)
             End If
             ' True means the steps ran without error, whether or not a row was inserted.
             flg_result = True
@@ -296,7 +298,7 @@ Partial Public Class ClsSumm
             ' inner exception.
             Throw New Exception("JBC12集3 " & ex.Message, ex)
         Finally
-            ' The reader is disposed on every path, including when the delete throws before the
+            ' The reader is disposed on every path, including when the query throws before the
             ' reader is created.
             If tblreader IsNot Nothing Then tblreader.Dispose()
         End Try
