@@ -76,8 +76,8 @@ Partial Public Class ClsSumm
                     insertSql += ")"
                     insertSql += " values("
                     ' Only NENDO and CHKKEY are quoted. Every other value goes in as written, so
-                    ' each column read must hold a numeric value. A DBNull value adds nothing
-                    ' between the commas.
+                    ' each column read must hold a numeric value. A DBNull value is written as
+                    ' 0, the column default, which JB4集3 adds up.
                     insertSql += " " & "'" + dtlRdr("tb1_NENDO") + "'" 'NENDO
                     insertSql += "," & dtlRdr("tb1_TCD") 'TCD
                     insertSql += "," & dtlRdr("tb1_HCD") 'HCD
@@ -85,21 +85,21 @@ Partial Public Class ClsSumm
                     ' matches the div = 01 filter in the delete.
                     insertSql += "," & wkDiv  'DIV
                     insertSql += ",'" & schkey & "'" 'CHKKEY
-                    insertSql += "," & dtlRdr("tb1_J0061") 'JB0012
+                    insertSql += "," & JB401Val(dtlRdr("tb1_J0061")) 'JB0012
 
                     ' JB0013 comes from the JISY10 row with DIV 0 for the same year, prefecture
                     ' and body.
                     insertSql += "," & Refer2("JISY10", "J0082", "NENDO = '" & dtlRdr("tb1_NENDO") & "'" & " And " & "TCD" & " = " & dtlRdr("tb1_TCD") & " And " & "HCD" & " = " & dtlRdr("tb1_HCD") & " And " & "DIV" & " = " & "00", "") 'JB0013
-                    insertSql += "," & dtlRdr("tb1_J0062") 'JB0015
+                    insertSql += "," & JB401Val(dtlRdr("tb1_J0062")) 'JB0015
                     ' JB0016 and JB0017 come from the JISY07001C row for the same year, prefecture
                     ' and body.
                     insertSql += "," & Refer2("JISY07001C", "J5222", "NENDO = '" & dtlRdr("tb1_NENDO") & "'" & " And " & "TCD" & " = " & dtlRdr("tb1_TCD") & " And " & "HCD" & " = " & dtlRdr("tb1_HCD"), "") 'JB0016
                     insertSql += "," & Refer2("JISY07001C", "J5223", "NENDO = '" & dtlRdr("tb1_NENDO") & "'" & " And " & "TCD" & " = " & dtlRdr("tb1_TCD") & " And " & "HCD" & " = " & dtlRdr("tb1_HCD"), "") 'JB0017
                     '差引可能計算額は無し
-                    insertSql += "," & dtlRdr("tb1_J0065") 'JB0018
-                    insertSql += "," & dtlRdr("tb1_J0064") 'JB0019
-                    insertSql += "," & dtlRdr("tb1_J0063") 'JB0020
-                    insertSql += "," & dtlRdr("tb1_J0066") 'JB0021
+                    insertSql += "," & JB401Val(dtlRdr("tb1_J0065")) 'JB0018
+                    insertSql += "," & JB401Val(dtlRdr("tb1_J0064")) 'JB0019
+                    insertSql += "," & JB401Val(dtlRdr("tb1_J0063")) 'JB0020
+                    insertSql += "," & JB401Val(dtlRdr("tb1_J0066")) 'JB0021
                     insertSql += ");"
 
                     db.ExecuteSql(insertSql)
@@ -118,6 +118,12 @@ Partial Public Class ClsSumm
         ' The function only ever returns True. Any failure reaches the caller as the wrapped
         ' exception.
         Return retBln
+    End Function
+
+    ' Returns the value as written in SQL, or 0 when it is DBNull.
+    Private Function JB401Val(ByVal v As Object) As String
+        If IsDBNull(v) Then Return "0"
+        Return CStr(v)
     End Function
 
     ''' <summary>
