@@ -82,8 +82,8 @@ Partial Public Class ClsSumm
                     sql += " ,JB0015"
                     sql += ")"
                     sql += " values("
-                    ' Only NENDO is quoted. The other values go in as bare numbers, so a DBNull
-                    ' count concatenates as empty text.
+                    ' Only NENDO is quoted. The other values go in as bare numbers, and a DBNull
+                    ' count is written as 0, the column default, which JB4集3 adds up.
                     sql += " " & "'" + dr("tb1_NENDO") + "'"
                     sql += "," & dr("tb1_TCD")
                     sql += "," & dr("tb1_HCD")
@@ -92,10 +92,10 @@ Partial Public Class ClsSumm
                     sql += "," & typ
                     sql += ",'" & w_key & "'"
                     ' J0091 to J0094 land in JB0012 to JB0015, in this order.
-                    sql += "," & dr("tb1_J0091")
-                    sql += "," & dr("tb1_J0092")
-                    sql += "," & dr("tb1_J0093")
-                    sql += "," & dr("tb1_J0094")
+                    sql += "," & If(IsDBNull(dr("tb1_J0091")), 0, dr("tb1_J0091"))
+                    sql += "," & If(IsDBNull(dr("tb1_J0092")), 0, dr("tb1_J0092"))
+                    sql += "," & If(IsDBNull(dr("tb1_J0093")), 0, dr("tb1_J0093"))
+                    sql += "," & If(IsDBNull(dr("tb1_J0094")), 0, dr("tb1_J0094"))
                     sql += ");"
 
                     db.ExecuteSql(sql)
