@@ -255,6 +255,10 @@ Partial Public Class ClsSumm
 
         Finally
 
+            If LV1SUB IsNot Nothing Then
+                LV1SUB.Dispose()
+            End If
+
             If LV1 IsNot Nothing Then
                 LV1.Dispose()
             End If
