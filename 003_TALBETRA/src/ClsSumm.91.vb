@@ -287,6 +287,9 @@ Partial Public Class ClsSumm
             Throw New Exception("JB61集3 " & ex.Message, ex)
         Finally
             'ADO の後処理
+            If pdr IsNot Nothing Then
+                pdr.Dispose()
+            End If
             If dr IsNot Nothing Then
                 dr.Dispose()
             End If
