@@ -237,6 +237,9 @@ Partial Public Class ClsSumm
             ' the inner exception.
             Throw New Exception("JB61集35 " & ex.Message, ex)
         Finally
+            If Odr2 IsNot Nothing Then
+                Odr2.Dispose()
+            End If
             If Odr1 IsNot Nothing Then
                 Odr1.Dispose()
             End If
