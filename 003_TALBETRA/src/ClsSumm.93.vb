@@ -260,6 +260,9 @@ Partial Public Class ClsSumm
 			' inner one.
 			Throw New Exception("JB61集4 " & ex.Message, ex)
 		Finally
+			If odbcDR_U IsNot Nothing Then
+				odbcDR_U.Dispose()
+			End If
 			If odbcDR IsNot Nothing Then
 				odbcDR.Dispose()
 			End If
