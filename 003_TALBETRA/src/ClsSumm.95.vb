@@ -255,6 +255,7 @@ Partial Public Class ClsSumm
             ' inner exception.
             Throw New Exception("JB61集5 " + ex.Message, ex)
         Finally
+            If W2rRs IsNot Nothing Then W2rRs.Dispose()
             If rRs IsNot Nothing Then rRs.Dispose()
         End Try
     End Function
