@@ -255,6 +255,9 @@ Partial Public Class ClsSumm
             ' codes are not undone here.
             Throw New Exception("JB61集7 " & ex.Message, ex)
         Finally
+            If TempTable IsNot Nothing Then
+                TempTable.Dispose()
+            End If
             If myTable IsNot Nothing Then
                 myTable.Dispose()
             End If
