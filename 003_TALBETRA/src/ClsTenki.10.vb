@@ -465,10 +465,12 @@ Partial Public Class ClsTenki
                 ret = CDec(dbrObj(0))
             End If
 
-            dbrObj.Dispose()
-
         Catch ex As Exception
             Throw New Exception("Refer2 " & ex.Message, ex)
+        Finally
+            If dbrObj IsNot Nothing Then
+                dbrObj.Dispose()
+            End If
         End Try
 
         Return ret
