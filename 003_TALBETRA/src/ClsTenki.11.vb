@@ -152,6 +152,7 @@ Partial Public Class ClsTenki
         Catch ex As Exception
             Throw New Exception("GetWareki " & ex.Message, ex)
         Finally
+            If myReader IsNot Nothing Then myReader.Dispose()
         End Try
 
         Return RET
@@ -197,6 +198,7 @@ Partial Public Class ClsTenki
         Catch ex As Exception
             Throw New Exception("GetSeireki " & ex.Message, ex)
         Finally
+            If myReader IsNot Nothing Then myReader.Dispose()
         End Try
 
 
