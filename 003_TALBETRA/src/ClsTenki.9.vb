@@ -285,7 +285,7 @@ Partial Public Class ClsTenki
         cmdSql += ",sum(tb1.G0A151) as tb1_G0A151"
         cmdSql += " from GETUA0 as tb1"
         ' The join limits the sums to insurers that J0604転1 put into SUMWORK.
-        cmdSql += " inner join SUMWORK as tb2 on tb1.TCD = tb2.TCD and tb1.HCD = tb2.HCD"
+        cmdSql += " inner join (select distinct TCD, HCD from SUMWORK) as tb2 on tb1.TCD = tb2.TCD and tb1.HCD = tb2.HCD"
         cmdSql += " where tb1.TUKI between '" & StWkNEN11 & "' and '" & StWkNEN22 & "'"
         cmdSql += " group by tb1.tcd , tb1.hcd;"
 
@@ -296,7 +296,7 @@ Partial Public Class ClsTenki
                     '更新
                     stSql = "UPDATE SUMWORK Set "
                     ' SUM101 takes one month's G0A028 through Refer2, not a sum over the window.
-                    stSql += " SUM101 =  " & Refer2("GETUA0", "G0A028", ("TCD = " & odr("tb1_TCD") & " And " & "HCD" & " = " & odr("tb1_HCD") & " And " & "TUKI" & " = " & "'2008/03/01'"), "")
+                    stSql += " SUM101 =  " & Refer2("GETUA0", "G0A028", ("TCD = " & odr("tb1_TCD") & " And " & "HCD" & " = " & odr("tb1_HCD") & " And " & "TUKI" & " = " & "'" & StWkNEN11 & "'"), "")
                     stSql += ",SUM105 =  " & odr("tb1_G0A113")
                     stSql += ",SUM109 =  " & odr("tb1_G0A036")
                     stSql += ",SUM115 =  " & odr("tb1_G0A151")
@@ -341,7 +341,7 @@ Partial Public Class ClsTenki
         cmdSql += ",sum(tb1.H0014) as tb1_H0014"
         cmdSql += ",sum(tb1.H0105) as tb1_H0105"
         cmdSql += " from HENKT01 as tb1"
-        cmdSql += " inner join SUMWORK as tb2 on tb1.TCD = tb2.TCD and tb1.HCD = tb2.HCD"
+        cmdSql += " inner join (select distinct TCD, HCD from SUMWORK) as tb2 on tb1.TCD = tb2.TCD and tb1.HCD = tb2.HCD"
         cmdSql += " where tb1.TUKI between '" & StWkNEN11 & "' and '" & StWkNEN22 & "'"
         cmdSql += " group by tb1.tcd , tb1.hcd;"
 
@@ -353,7 +353,7 @@ Partial Public Class ClsTenki
                     stSql = "UPDATE SUMWORK SET "
                     ' SUM102 likewise takes one month's H0024 through Refer2, not a sum over the
                     ' window.
-                    stSql += " SUM102 =  " & Refer2("HENKT01", "H0024", ("TCD = " & odr("tb1_TCD") & " And " & "HCD" & " = " & odr("tb1_HCD") & " And " & "TUKI" & " = " & "'2008/03/01'"), "")
+                    stSql += " SUM102 =  " & Refer2("HENKT01", "H0024", ("TCD = " & odr("tb1_TCD") & " And " & "HCD" & " = " & odr("tb1_HCD") & " And " & "TUKI" & " = " & "'" & StWkNEN11 & "'"), "")
                     stSql += ",SUM106 =  " & odr("tb1_H0294")
                     stSql += ",SUM110 =  " & odr("tb1_H0014")
                     stSql += ",SUM116 =  " & odr("tb1_H0105")
@@ -399,6 +399,7 @@ Partial Public Class ClsTenki
         cmdSql += ",tb1.SUM110 as tb1_SUM110"
         cmdSql += ",tb1.SUM115 as tb1_SUM115"
         cmdSql += ",tb1.SUM116 as tb1_SUM116"
+        cmdSql += ",tb1.NENDO as tb1_NENDO"
         cmdSql += " from SUMWORK as tb1;"
 
         Try
@@ -421,7 +422,7 @@ Partial Public Class ClsTenki
                         stSql += ",J5442 =  " & odr("tb1_SUM116")
                     End If
 
-                    stSql += " where TCD = " & odr("tb1_TCD") & " and HCD =" & odr("tb1_HCD") & ";"
+                    stSql += " where NENDO = '" & odr("tb1_NENDO") & "' and TCD = " & odr("tb1_TCD") & " and HCD =" & odr("tb1_HCD") & ";"
 
                     db.ExecuteSql(stSql, -1)
                 End While
