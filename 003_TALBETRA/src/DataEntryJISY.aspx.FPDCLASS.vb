@@ -401,11 +401,11 @@ Partial Public Class FPDCLASSjcsv
         ' JISYFINP1 drives the query. An insurer missing from any of JISYFINP2, 3 or 4 is dropped
         ' by the inner joins and produces no line at all.
         sqlSTRJY07031 = sqlSTRJY07031 & " from JISYFINP1 As tb1 "
-        ' Rows are matched on HCD alone. Each tb1 row pairs with every tb2, tb3 and tb4 row that
-        ' has the same HCD, whatever their NENDO or TCD.
-        sqlSTRJY07031 = sqlSTRJY07031 & " inner join JISYFINP2 As tb2 On tb1.HCD =  tb2.HCD"
-        sqlSTRJY07031 = sqlSTRJY07031 & " inner join JISYFINP3 As tb3 On tb1.HCD =  tb3.HCD"
-        sqlSTRJY07031 = sqlSTRJY07031 & " inner join JISYFINP4 As tb4 On tb1.HCD =  tb4.HCD"
+        ' Rows are matched on HCD, NENDO and TCD. Each tb1 row pairs only with the tb2, tb3 and
+        ' tb4 rows of the same insurer, year and prefecture code.
+        sqlSTRJY07031 = sqlSTRJY07031 & " inner join JISYFINP2 As tb2 On tb1.HCD =  tb2.HCD AND tb1.NENDO = tb2.NENDO AND tb1.TCD = tb2.TCD"
+        sqlSTRJY07031 = sqlSTRJY07031 & " inner join JISYFINP3 As tb3 On tb1.HCD =  tb3.HCD AND tb1.NENDO = tb3.NENDO AND tb1.TCD = tb3.TCD"
+        sqlSTRJY07031 = sqlSTRJY07031 & " inner join JISYFINP4 As tb4 On tb1.HCD =  tb4.HCD AND tb1.NENDO = tb4.NENDO AND tb1.TCD = tb4.TCD"
         ' Sets the line order in the file: by NENDO first, then by HCD within each year.
         sqlSTRJY07031 = sqlSTRJY07031 & " ORDER BY tb1.NENDO ASC , tb1.HCD ASC "
 
