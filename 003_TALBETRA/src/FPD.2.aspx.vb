@@ -304,7 +304,7 @@ Partial Public Class FPDCLASSjH30
 
     ''' <summary>
     ''' DJOK2238 turns rows 0 to OUTCNT of JISYFDW into fixed-width records, sorts them by
-    ''' prefecture, insurer and form number, and writes them to gPATH.
+    ''' prefecture, insurer, form number and year, and writes them to gPATH.
     ''' </summary>
     Public Function DJOK2238(ByVal g開始年度 As String, ByVal g終了年度 As String, ByVal gPATH As String, ByVal gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ As String, ByVal gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ As String) As Boolean
 
@@ -454,11 +454,12 @@ Partial Public Class FPDCLASSjH30
                 ReDim Preserve keys5(i)
                 ReDim Preserve ary(i)
 
-                ' keys4 and keys5 are never filled. Their Nothing entries join as empty strings,
-                ' so the key is prefecture, insurer and form number only.
+                ' keys5 is never filled. Its Nothing entries join as empty strings, so the key is
+                ' prefecture, insurer, form number and year.
                 keys1(i) = JISYFDW(1, i)
                 keys2(i) = JISYFDW(2, i)
                 keys3(i) = JISYFDW(3, i)
+                keys4(i) = JISYFDW(0, i)
 
                 ary(i) = strSQL
 
@@ -466,8 +467,8 @@ Partial Public Class FPDCLASSjH30
 
             For i = 0 To OUTCNT
                 ' The key is built from fixed-width zero-padded parts, so string order matches
-                ' numeric order. For example, prefecture "13", insurer "001" and form "07" give
-                ' "1300107".
+                ' numeric order. For example, prefecture "13", insurer "001", form "07" and year
+                ' "24" give "130010724".
                 keys0(i) = keys0(i) & keys1(i)
                 keys0(i) = keys0(i) & keys2(i)
                 keys0(i) = keys0(i) & keys3(i)
@@ -475,8 +476,8 @@ Partial Public Class FPDCLASSjH30
                 keys0(i) = keys0(i) & keys5(i)
             Next
 
-            ' ary is reordered alongside keys0. Array.Sort is not stable, so rows with equal keys
-            ' (the same insurer in different years) come out in no guaranteed order.
+            ' ary is reordered alongside keys0. Array.Sort is not stable, so the year is part of
+            ' the key to keep the same insurer's records in year order.
             Array.Sort(keys0, ary)
 
             For i = 0 To OUTCNT
