@@ -55,7 +55,7 @@ Partial Public Class FPDCLASSjH30
                     Dim CHKKEY As String = DateTime.Parse(NENDO).ToString("yyyy") & "000000" & TCD & JISYFDW2(2, i) & Integer.Parse(DIV).ToString("00")
 
                     '全身障害発生年月日、その他障害発生年月日等発生年月日をワーク日付(西暦６桁)から厚労省出力日付(西暦８桁)に転換
-                    Dim ZSDATE As String = JISYFDW2(8, i).Substring(0, 6)
+                    Dim ZSDATE As String = If(Len(JISYFDW2(8, i)) >= 6, JISYFDW2(8, i).Substring(0, 6), "")
                     Dim F0021DATE As String = ""
                     If ZSDATE <> "" Then
                         ' The first two digits choose the offset: 20 and above use 和暦西暦変換変数, below
@@ -77,8 +77,7 @@ Partial Public Class FPDCLASSjH30
                     ' quoted into the SQL.
                     Dim J0012 As String = If(ZSDATE.Trim = "" Or ZSDATE.Trim = "000000", "", DateTime.Parse((F0021DATE.Substring(0, 4) & "/" & F0021DATE.Substring(4, 2) & "/" & F0021DATE.Substring(6, 2))))
 
-                    ' Same rule as the first date: column 9 needs at least six characters, and a
-                    ' shorter value ends the run.
+                    ' Column 9 needs at least six characters, and a shorter value ends the run.
                     Dim ZKDATE As String = JISYFDW2(9, i).Substring(0, 6)
                     Dim F0032DATE As String = ""
                     If ZKDATE <> "" Then
