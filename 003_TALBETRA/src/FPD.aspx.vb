@@ -126,7 +126,7 @@ Partial Public Class FPDCLASSjH30
                                 ' J0010 is the name from 附表事業名 for this g基準日 text, 区分 2 and
                                 ' the category code. Quotes are doubled both in the code and
                                 ' in the returned name.
-                                sql += ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & g基準日 & "' AND 区分=2 AND CD='" & Replace(sK, "'", "''") & "'"), "'", "''") & "'"
+                                sql += ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & g基準日 & "' AND 区分=2 AND CD='" & Replace(sK.Trim, "'", "''") & "'"), "'", "''") & "'"
                             Else
                                 sql += ",J0010 = ''"
                             End If
