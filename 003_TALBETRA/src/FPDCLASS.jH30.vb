@@ -3,6 +3,7 @@ Partial Public Class FPDCLASSjH30
                     gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ As String, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ As String) As Boolean
         Dim myReader As System.Data.Odbc.OdbcDataReader = Nothing
         Dim 出力ﾊﾞｯﾌｧ As String = ""
+        Dim objWriter As System.IO.StreamWriter = Nothing
         ' The key and line arrays are class fields, so they are reset here to stop a previous call
         ' leaking into this one.
         ReDim keys0(0)
@@ -27,7 +28,7 @@ Partial Public Class FPDCLASSjH30
             'ファイル書込み
             Dim MS932 As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
             'ファイルＯＰＥＮ(引数２はOverWriteかどうか False=OverWrite)
-            Dim objWriter As New System.IO.StreamWriter(gPATH, False, MS932)
+            objWriter = New System.IO.StreamWriter(gPATH, False, MS932)
             ' The loop runs to OUTCNT inclusive, so OUTCNT is the last column index, not a count.
             ' JISYFDW needs columns 0 to OUTCNT and rows up to 136.
             For i As Integer = 0 To OUTCNT
@@ -210,6 +211,10 @@ Partial Public Class FPDCLASSjH30
             'ファイルＣｌｏｓｅ
             objWriter.Close()
         Catch ex As Exception
+            If objWriter IsNot Nothing Then
+                objWriter.Dispose()
+                System.IO.File.Delete(gPATH)
+            End If
             ' The method name is put in front of the message and the first exception is kept as
             ' the inner one.
             Throw New Exception("DJOY060317 " & ex.Message, ex)
