@@ -23,7 +23,7 @@ Partial Public Class FPDCLASSjH30
             Ifile.Close()
             ' Records must be separated by CRLF; a file with bare LF line ends becomes a single
             ' element. A file ending in CRLF gives an empty last element, which the count loop
-            ' skips and the fill loop stops on.
+            ' and the fill loop both skip.
             vntCsvData = Split(dataArray, vbCrLf)
             '****************************************
             '** 条件分岐してエクセル出力を行う行数を調査 **
@@ -63,9 +63,9 @@ Partial Public Class FPDCLASSjH30
             End If
             '****************************************
             For I As Integer = 0 To vntCsvData.Length - 1
-                ' The fill loop ends at the first empty line.
+                ' The fill loop skips empty lines.
                 If vntCsvData(I) = "" Then
-                    Exit For
+                    Continue For
                 End If
                 strPrtCsr = vntCsvData(I)
                 Dim SHIKIBETUKEY As String
@@ -205,9 +205,9 @@ Partial Public Class FPDCLASSjH30
             End If
             '****************************************
             For I As Integer = 0 To vntCsvData.Length - 1
-                ' Stops at the first empty line, including the one a trailing CRLF leaves.
+                ' Skips empty lines, including the one a trailing CRLF leaves.
                 If vntCsvData(I) = "" Then
-                    Exit For
+                    Continue For
                 End If
                 strPrtCsr = vntCsvData(I)
                 Dim SHIKIBETUKEY As String
@@ -373,9 +373,9 @@ Partial Public Class FPDCLASSjH30
             End If
             '****************************************
             For I As Integer = 0 To vntCsvData.Length - 1
-                ' Stops at the first empty line.
+                ' Skips empty lines.
                 If vntCsvData(I) = "" Then
-                    Exit For
+                    Continue For
                 End If
                 strPrtCsr = vntCsvData(I)
                 Dim SHIKIBETUKEY As String
