@@ -58,9 +58,9 @@ Partial Public Class FPDCLASSjH30
             End If
 
             For pi1 As Integer = 0 To xyz.Length - 1
-                ' Reading stops at the first empty line, including the one Split leaves after a
+                ' Empty lines are skipped, including the one Split leaves after a
                 ' final CrLf.
-                If xyz(pi1) = "" Then Exit For
+                If xyz(pi1) = "" Then Continue For
 
                 pd1 = xyz(pi1)
 
