@@ -354,6 +354,10 @@ Partial Public Class FPDCLASSjH30
                             jugyoin(59) = objCmdR2("t6_J0019")
                         End If
                     End If   '1以上
+                    objCmdR2.Close()
+                    For i As Integer = 0 To 59
+                        If i Mod 10 <> 0 AndAlso jugyoin(i) Is Nothing Then jugyoin(i) = "0"
+                    Next
 
                     Dim t601 As String = jugyoin(00)
                     Dim t611 As String = jugyoin(10)
@@ -522,6 +526,9 @@ Partial Public Class FPDCLASSjH30
         Finally
             If objCmdR IsNot Nothing Then
                 objCmdR.Dispose()
+            End If
+            If objCmdR2 IsNot Nothing Then
+                objCmdR2.Dispose()
             End If
         End Try
 STEP_EXIT:
