@@ -111,9 +111,9 @@ Partial Public Class FPDCLASSjH30
                             ' T08F41B is never blank, so only the code decides whether the name is
                             ' looked up.
                             If T08F41B.Trim <> "" And J0002.Trim <> "" Then
-                                ' The update matches CD on the untrimmed code, while the insert
-                                ' branch matches on the trimmed one.
-                                sql = sql & ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & NENDO & "' AND 区分=2 AND CD='" & J0002.Replace("'", "''") & "'"), "'", "''") & "'"
+                                ' The update matches CD on the trimmed code, as the insert
+                                ' branch does.
+                                sql = sql & ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & NENDO & "' AND 区分=2 AND CD='" & J0002.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 sql = sql & ",J0010 = ''"
                             End If
