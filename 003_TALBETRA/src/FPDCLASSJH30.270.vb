@@ -198,12 +198,13 @@ Partial Public Class FPDCLASSjH30
                 & " ORDER BY TCD ASC , HCD ASC "
 
         DJOK0404 = False
+        Dim writer As StreamWriter = Nothing
         Try
-            Dim encode As Encoding = Encoding.GetEncoding("Shift_JIS")
-            ' False overwrites any existing file at gPATH rather than appending.
-            Dim writer As New StreamWriter(gPATH, False, encode)
             ' OUTCNT counts only this call. JISCNT keeps the total across calls.
             OUTCNT = 0
+            Dim encode As Encoding = Encoding.GetEncoding("Shift_JIS")
+            ' False overwrites any existing file at gPATH rather than appending.
+            writer = New StreamWriter(gPATH, False, encode)
 
             dr_JISK04 = dbj.ExecuteSql2(gYYCD)
 
@@ -306,6 +307,7 @@ Partial Public Class FPDCLASSjH30
             ' This runs even after an exception. A run that wrote no rows leaves no file behind. A
             ' run that failed after writing some rows keeps the partial file and still adds its
             ' count to JISCNT.
+            If writer IsNot Nothing Then writer.Close()
             If OUTCNT = 0 And File.Exists(gPATH) Then
                 File.Delete(gPATH)
             Else
