@@ -62,6 +62,7 @@ Partial Public Class FPDCLASSjH30
                     SEQ = SEQ & " FROM JISY08F12C As t1"
                     SEQ = SEQ + " WHERE  t1.NENDO='" & CDate(Myreader("tb1_NENDO")).ToString("yyyy/MM/dd") & "' AND t1.TCD=" & Myreader("tb1_TCD") & " AND t1.HCD=" & Myreader("tb1_HCD")
 
+                    If JISY1F12reader IsNot Nothing Then JISY1F12reader.Dispose()
                     JISY1F12reader = dbj.ExecuteSql2(SEQ)
                     Dim putDataNo13(9) As String
                     If JISY1F12reader.HasRows AndAlso JISY1F12reader.Read() Then
@@ -128,6 +129,9 @@ Partial Public Class FPDCLASSjH30
         Finally
             If Myreader IsNot Nothing Then
                 Myreader.Dispose()
+            End If
+            If JISY1F12reader IsNot Nothing Then
+                JISY1F12reader.Dispose()
             End If
         End Try
 
