@@ -215,6 +215,7 @@ Partial Public Class FPDCLASSjH30
         ' Everything above runs outside the Try. A prefecture or insurer number that
         ' SqlInteger07031 rejects throws a plain, unwrapped exception before the file is opened,
         ' and the Finally block does not run.
+        Dim iFs As System.IO.StreamWriter = Nothing
         Try
             ' Code page 932 is Shift-JIS. The widths here count characters. Every character
             ' written is an ASCII digit, sign or space, so character and byte widths match.
@@ -222,7 +223,7 @@ Partial Public Class FPDCLASSjH30
               System.Text.Encoding.GetEncoding(932)
             ' Passing False overwrites any existing file at gPATH. The file exists from this point
             ' even if the query then fails.
-            Dim iFs As New System.IO.StreamWriter(gPATH, False, enc)
+            iFs = New System.IO.StreamWriter(gPATH, False, enc)
             ' OUTCNT counts rows written by this call. Each row is three records, so the file has
             ' 3 × OUTCNT lines. The Finally block reads OUTCNT to choose between deleting the file
             ' and adding to JISCNT.
@@ -607,6 +608,9 @@ Partial Public Class FPDCLASSjH30
             ' InnerException.
             Throw New Exception("DJOY07031 " & ex.Message, ex)
         Finally
+            If Not iFs Is Nothing Then
+                iFs.Close()
+            End If
             ' An export with no rows is removed. Otherwise its row count joins the running JISCNT.
             ' A failure after at least one row keeps the partial file and still adds its rows to
             ' JISCNT.
