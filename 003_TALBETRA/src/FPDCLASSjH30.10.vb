@@ -47,10 +47,10 @@ Partial Public Class FPDCLASSjH30
                 If JISYFDW2(7, i) = "NC2" And j_year >= g開始年度 And j_year <= g終了年度 Then
                     Tcd = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     percnt = "00"
-                    ' CHKKEY is the year, six zeros, the prefecture code, the insurer cell as
-                    ' read, and "00". For example 2018, "13" and "5" give "2018000000135" & "00".
+                    ' CHKKEY is the year, six zeros, the prefecture code, the insurer code as
+                    ' three digits, and "00". For example 2018, "13" and "5" give "201800000013005" & "00".
                     ' The UPDATE finds its row by this key alone.
-                    CHKKEY = Date.Parse(j_year).ToString("yyyy") & "000000" & Tcd & JISYFDW2(2, i) & Integer.Parse(percnt).ToString("00")
+                    CHKKEY = Date.Parse(j_year).ToString("yyyy") & "000000" & Tcd & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(percnt).ToString("00")
 
 
                     ' Rows that fail this check against 保険者マスタ for the prefecture with SEL=1 are
