@@ -246,6 +246,7 @@ Partial Public Class ClsPrtput
                     If cn("tb2_DIV") = 15 Then
                         UpdSql += ",J101015 =  " & "'" + cn("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
+                    Dim nullPos As Integer = UpdSql.Length
                     If cn("tb2_DIV") = 1 Then
                         UpdSql += ",J101101 =  " & cn("tb2_J0011").ToString
                     End If
@@ -696,6 +697,8 @@ Partial Public Class ClsPrtput
                     If cn("tb2_DIV") = 15 Then
                         UpdSql += ",J116115 =  " & cn("tb2_J0161").ToString
                     End If
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    UpdSql = UpdSql.Substring(0, nullPos) & (UpdSql.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     UpdSql += " where NENDO = " & "'" & cn("tb1_NENDO") & "'" & " and TCD = " & cn("tb1_TCD") & " and HCD = " & cn("tb1_HCD") & ";"
                     db.ExecuteSql(UpdSql, -1)
                 Loop

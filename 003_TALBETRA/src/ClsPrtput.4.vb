@@ -292,6 +292,7 @@ Partial Public Class ClsPrtput
                     If readerJISY07_1.Item("tb2_DIV") = 30 Then
                         strsql2 += ",J201015 =  " & "'" + Replace(readerJISY07_1.Item("tb2_J0010").ToString, "'", "''") + "'"
                     End If
+                    Dim nullPos As Integer = strsql2.Length
                     ' J0011 goes to the J2011xx group, unquoted. The remaining groups down to
                     ' J0019 repeat this pattern, each one shifting the source column and the third
                     ' and fourth digits of the target column together.
@@ -747,6 +748,8 @@ Partial Public Class ClsPrtput
                     If readerJISY07_1.Item("tb2_DIV") = 30 Then
                         strsql2 += ",J216115 =  " & readerJISY07_1.Item("tb2_J0161").ToString
                     End If
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    strsql2 = strsql2.Substring(0, nullPos) & (strsql2.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The WHERE uses the same three join keys read from the current row. So each
                     ' UPDATE writes back only into the JISYFINP2 row the source row was joined to.
                     ' NENDO is quoted with single quotes doubled. TCD and HCD are appended as bare

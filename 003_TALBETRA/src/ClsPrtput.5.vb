@@ -206,6 +206,7 @@ Partial Public Class ClsPrtput
                     If RS1("tb2_DIV") = 44 Then strsql2 += ",J301014 =  " & "'" + Replace(RS1("tb2_J0010").ToString, "'", "''") + "'"
                     If RS1("tb2_DIV") = 45 Then strsql2 += ",J301015 =  " & "'" + Replace(RS1("tb2_J0010").ToString, "'", "''") + "'"
 
+                    Dim nullPos As Integer = strsql2.Length
                     ' From here on, values go into the statement unquoted, exactly as ToString
                     ' renders them. The target columns take them as numeric literals. Example: DIV
                     ' 40 with source J0011 writes J301110.
@@ -345,6 +346,8 @@ Partial Public Class ClsPrtput
                     If RS1("tb2_DIV") = 44 Then strsql2 = strsql2 + ",J301914 =  " + RS1("tb2_J0019").ToString
                     If RS1("tb2_DIV") = 45 Then strsql2 = strsql2 + ",J301915 =  " + RS1("tb2_J0019").ToString
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    strsql2 = strsql2.Substring(0, nullPos) & (strsql2.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The key is taken from the joined row, not from the globals. Each update
                     ' therefore hits only the JISYFINP3 row that produced it. NENDO is quoted; TCD
                     ' and HCD are inserted as numbers.

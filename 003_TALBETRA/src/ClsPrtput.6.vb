@@ -239,6 +239,7 @@ Partial Public Class ClsPrtput
                         UPDATE1 += ",J401015 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
+                    Dim nullPos As Integer = UPDATE1.Length
                     If dr("tb2_DIV") = 46 Then
                         UPDATE1 += ",J401101 = " & " " + dr("tb2_J0011").ToString
                     End If
@@ -719,6 +720,8 @@ Partial Public Class ClsPrtput
                         UPDATE1 += ",J401915 = " & " " + dr("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    UPDATE1 = UPDATE1.Substring(0, nullPos) & (UPDATE1.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     UPDATE1 += " where NENDO = '" & dr("tb1_NENDO") & "'" & " and TCD = " & dr("tb1_TCD") & " and HCD = " & dr("tb1_HCD") & ";"
                     db.ExecuteSql(UPDATE1, -1)
                 End While
