@@ -299,6 +299,7 @@ Partial Public Class ClsPrtput
                         strSet += ",J201015 = " & " " & "'" & readcmd("tb2_J0010").ToString.Replace("'", "''") & "'"
                     End If
 
+                    Dim nullPos As Integer = strSet.Length
                     ' From here on each value is pasted in without quotes. The text of each source
                     ' value must therefore already be a valid SQL literal, such as a number.
                     If readcmd("tb2_DIV") = 16 Then
@@ -780,6 +781,8 @@ Partial Public Class ClsPrtput
                     End If
 
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    strSet = strSet.Substring(0, nullPos) & (strSet.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The key comes from the tb1 side, and it equals tb2's key because of the
                     ' join. Every JISYFINP2 row sharing that NENDO, TCD and HCD is updated. Worked
                     ' example: DIV 23 sets the eleven columns J201008 to J201908 and J216108.

@@ -253,11 +253,11 @@ Partial Public Class ClsPrtput
                         sql2 += ",J401015 =  " & "'" & dr("tb2_J0010").ToString.Replace("'", "''") & "'"
                     End If
 
+                    Dim nullPos As Integer = sql2.Length
                     ' From J0011 on, values go into the statement unquoted, so they must render as
-                    ' plain numeric text. A DBNull renders as an empty string and leaves the
-                    ' assignment with no value. The UPDATE then fails, and the error comes out
-                    ' through the wrapped exception below. Example: DIV 46 with J0011 lands in
-                    ' J401101.
+                    ' plain numeric text. A DBNull renders as an empty string, and that assignment
+                    ' is given NULL before the WHERE clause is added. Example: DIV 46 with J0011
+                    ' lands in J401101.
                     If dr("tb2_DIV") = 46 Then
                         sql2 += ",J401101 =  " & dr("tb2_J0011").ToString
                     End If
@@ -629,6 +629,8 @@ Partial Public Class ClsPrtput
                         sql2 += ",J401915 =  " & dr("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    sql2 = sql2.Substring(0, nullPos) & (sql2.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The WHERE uses the key from the summary side of the join, so the values go
                     ' back to the row they were joined against. TCD and HCD are put in unquoted
                     ' and must be numeric. If the key is not unique in JISYFINP4, every matching

@@ -256,10 +256,10 @@ Partial Public Class ClsPrtput
                         strSQL2 += ",J301015 =  " & "'" + Replace(dataReader("tb2_J0010").ToString(), "'", "''") + "'"
                     End If
 
+                    Dim nullPos As Integer = strSQL2.Length
                     ' From here on the amounts go in without quotes, so each value must render as
-                    ' a plain number. A null amount renders as empty text and leaves "J301101 =
-                    ' ," with no value. The database rejects that statement, and the whole run
-                    ' ends through the Catch below.
+                    ' a plain number. A null amount renders as empty text, and that assignment is
+                    ' given NULL before the WHERE clause is added.
                     If dataReader("tb2_DIV") = 31 Then
                         strSQL2 += ",J301101 =  " & dataReader("tb2_J0011").ToString()
                     End If
@@ -628,6 +628,8 @@ Partial Public Class ClsPrtput
                         strSQL2 += ",J301915 =  " & dataReader("tb2_J0019").ToString()
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    strSQL2 = strSQL2.Substring(0, nullPos) & (strSQL2.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     'WHERE句
                     strSQL2 += " where NENDO = " & "'" & Replace(dataReader("tb1_NENDO").ToString(), "'", "''") & "'" & " and TCD = " & dataReader("tb1_TCD") & " and HCD = " & dataReader("tb1_HCD") & ";"
 
