@@ -269,10 +269,11 @@ Partial Public Class ClsPrtput
                     If vReccnt("tb2_DIV") = 15 Then
                         wStrSql2 += ",J101015 =  " & "'" & vReccnt("tb2_J0010").ToString().Replace("'", "''") & "'"
                     End If
+                    Dim nullPos As Integer = wStrSql2.Length
                     ' From J0011 onward the values are put in without quotes, so their text must
                     ' already be a valid SQL literal. A DBNull value becomes an empty string
-                    ' through ToString, which leaves the assignment with nothing after the equals
-                    ' sign. Numeric values are formatted by ToString with the current culture, so
+                    ' through ToString, and that assignment is given NULL before the WHERE clause
+                    ' is added. Numeric values are formatted by ToString with the current culture, so
                     ' the decimal separator in the text follows that culture.
                     If vReccnt("tb2_DIV") = 1 Then
                         ' Same pattern as the J0010 block, with J0011 going to J1011 plus the
@@ -685,6 +686,8 @@ Partial Public Class ClsPrtput
                     End If
 
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    wStrSql2 = wStrSql2.Substring(0, nullPos) & (wStrSql2.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The WHERE clause takes NENDO, TCD and HCD from the tb1 side of the same
                     ' reader row. The update therefore lands on the exact row the values were
                     ' joined to, and no other row is touched.

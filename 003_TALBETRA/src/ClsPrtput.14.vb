@@ -265,8 +265,9 @@ Partial Public Class ClsPrtput
                     If dr("tb2_DIV") = 30 Then
                         sUpdate += ",J201015 =  " & "'" & Replace(dr("tb2_J0010").ToString, "'", "''") & "'"
                     End If
-                    ' J0011 to J0019 are appended without quotes. So each value must be non-null,
-                    ' and its ToString text must be a valid numeric literal. ToString follows the
+                    Dim nullPos As Integer = sUpdate.Length
+                    ' J0011 to J0019 are appended without quotes. So each value's ToString text must
+                    ' be a valid numeric literal; a null one is given NULL. ToString follows the
                     ' current culture, so the decimal separator matters for fractional values.
                     If dr("tb2_DIV") = 16 Then
                         sUpdate += ",J201101 =  " & dr("tb2_J0011").ToString
@@ -692,6 +693,8 @@ Partial Public Class ClsPrtput
                     If dr("tb2_DIV") = 30 Then
                         sUpdate += ",J201915 =  " & dr("tb2_J0019").ToString
                     End If
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    sUpdate = sUpdate.Substring(0, nullPos) & (sUpdate.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The row is chosen by the keys read from JISYFINP2, so the summary row joined
                     ' above is written. Any other JISYFINP2 rows with the same three keys are
                     ' written as well. TCD and HCD are appended without quotes and must turn into

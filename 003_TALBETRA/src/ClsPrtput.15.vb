@@ -223,8 +223,9 @@ Partial Public Class ClsPrtput
                     If rs("tb2_DIV") = 44 Then strｾｯﾄ += ",J301014 =  " & "'" & Replace(rs("tb2_J0010").ToString, "'", "''") & "'"
                     If rs("tb2_DIV") = 45 Then strｾｯﾄ += ",J301015 =  " & "'" & Replace(rs("tb2_J0010").ToString, "'", "''") & "'"
 
-                    ' Amounts are spliced in unquoted through ToString, so each one must be
-                    ' non-null and print as a SQL numeric literal.
+                    Dim nullPos As Integer = strｾｯﾄ.Length
+                    ' Amounts are spliced in unquoted through ToString, so each one must print as
+                    ' a SQL numeric literal; a null one is given NULL.
                     If rs("tb2_DIV") = 31 Then strｾｯﾄ += ",J301101 =  " & rs("tb2_J0011").ToString
                     If rs("tb2_DIV") = 32 Then strｾｯﾄ += ",J301102 =  " & rs("tb2_J0011").ToString
                     If rs("tb2_DIV") = 33 Then strｾｯﾄ += ",J301103 =  " & rs("tb2_J0011").ToString
@@ -355,6 +356,8 @@ Partial Public Class ClsPrtput
                     If rs("tb2_DIV") = 44 Then strｾｯﾄ += ",J301914 =  " & rs("tb2_J0019").ToString
                     If rs("tb2_DIV") = 45 Then strｾｯﾄ += ",J301915 =  " & rs("tb2_J0019").ToString
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    strｾｯﾄ = strｾｯﾄ.Substring(0, nullPos) & (strｾｯﾄ.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The target is the same tb1 row the source was joined to, keyed by its own
                     ' NENDO, TCD and HCD. TCD and HCD go in unquoted as numbers.
                     strｾｯﾄ += " where NENDO = " & "'" & Replace(rs("tb1_NENDO").ToString, "'", "''") & "'" & " and TCD = " & rs("tb1_TCD") & " and HCD = " & rs("tb1_HCD") & ";"

@@ -256,11 +256,12 @@ Partial Public Class ClsPrtput
                     If objRs("tb2_DIV") = 60 Then
                         strSql1 += ",J401015 =  " & QuoteLiteral(objRs("tb2_J0010"))
                     End If
+                    Dim nullPos As Integer = strSql1.Length
                     ' From here on the values go in unquoted, so J0011 to J0019 must render as
-                    ' numeric SQL literals. A DBNull renders as an empty string and leaves the
-                    ' assignment with no value, so the statement fails and the error surfaces
-                    ' through the Catch below. ToString uses the current culture, so a value of
-                    ' 1.5 is written as 1,5 under a culture with a comma decimal separator.
+                    ' numeric SQL literals. A DBNull renders as an empty string, and that
+                    ' assignment is given NULL before the WHERE clause is added. ToString uses the
+                    ' current culture, so a value of 1.5 is written as 1,5 under a culture with a
+                    ' comma decimal separator.
                     If objRs("tb2_DIV") = 46 Then
                         strSql1 += ",J401101 =  " & objRs("tb2_J0011").ToString
                     End If
@@ -621,6 +622,8 @@ Partial Public Class ClsPrtput
                     If objRs("tb2_DIV") = 60 Then
                         strSql1 += ",J401915 =  " & objRs("tb2_J0019").ToString
                     End If
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    strSql1 = strSql1.Substring(0, nullPos) & (strSql1.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The key comes from tb1, and the join keeps it equal to tb2's key, so each
                     ' UPDATE touches only the row this record came from. TCD and HCD go in
                     ' unquoted and must be numeric. NENDO is quoted the same way as in the query.
