@@ -268,6 +268,7 @@ Partial Public Class ClsPrtput
                     If MyReader("tb2_DIV") = 15 Then
                         strUpdate += ",J101015 =  '" + MyReader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
+                    Dim nullPos As Integer = strUpdate.Length
                     ' From here on the nine figures J0011 to J0019 go to the columns J1011dd to
                     ' J1019dd, where dd is the two-digit DIV. For example, a row with DIV 7 writes
                     ' J0014 to J101407 and J0019 to J101907. These values are appended without
@@ -680,6 +681,8 @@ Partial Public Class ClsPrtput
                     If MyReader("tb2_DIV") = 15 Then
                         strUpdate += ",J101915 =  " + MyReader("tb2_J0019").ToString
                     End If
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    strUpdate = strUpdate.Substring(0, nullPos) & (strUpdate.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The target row is chosen by the same three keys the join used, so each
                     ' category row updates only the catalogue row it was joined with. NENDO is
                     ' quoted with its single quotes doubled, while TCD and HCD are inserted

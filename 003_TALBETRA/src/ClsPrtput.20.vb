@@ -276,6 +276,7 @@ Partial Public Class ClsPrtput
                     End If
 
 
+                    Dim nullPos As Integer = cmdTxt2.Length
                     ' The nine value groups follow the same slot rule, with the group number taken
                     ' from the source column. For example, a DIV 20 row writes J0011 to J201105,
                     ' J0014 to J201405 and J0019 to J201905.
@@ -704,6 +705,8 @@ Partial Public Class ClsPrtput
                         cmdTxt2 += ",J201915 =  " & OdbcReader("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    cmdTxt2 = cmdTxt2.Substring(0, nullPos) & (cmdTxt2.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The keys come from the tb1 side of the joined row, so the update hits
                     ' exactly the JISYFINP2 row that was joined. NENDO is quoted, while TCD and
                     ' HCD are compared as bare numbers. Several DIV rows for the same HCD update

@@ -251,11 +251,11 @@ Partial Public Class ClsPrtput
                     End If
                     '-------------------------------------名前
 
+                    Dim nullPos As Integer = sSql2.Length
                     If OdbcDr("tb2_DIV") = 31 Then
                         ' From here on, values are appended without quotes, so J0011 through J0019
-                        ' must hold numbers. A null becomes an empty string and leaves nothing
-                        ' after the equals sign. The database then rejects the statement, and the
-                        ' error comes out through the Catch below.
+                        ' must hold numbers. A null becomes an empty string, and that assignment is
+                        ' given NULL before the WHERE clause is added.
                         sSql2 &= ",J301101 =  " & OdbcDr("tb2_J0011").ToString
                     End If
                     If OdbcDr("tb2_DIV") = 32 Then
@@ -626,6 +626,8 @@ Partial Public Class ClsPrtput
                         sSql2 &= ",J301915 =  " & OdbcDr("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    sSql2 = sSql2.Substring(0, nullPos) & (sSql2.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The UPDATE targets the same NENDO, TCD and HCD the joined row came from. A
                     ' report row with all fifteen categories receives fifteen separate UPDATEs,
                     ' each touching only its own slot, so they do not overwrite one another. TCD
