@@ -288,6 +288,7 @@ Partial Public Class ClsPrtput
                         sqlString += ",J101015 =  " & "'" + J07016FS5Quote(objRd("tb2_J0010")) + "'"
                     End If
 
+                    Dim nullPos As Integer = sqlString.Length
                     ' Each group maps one division column onto fifteen numbered target columns.
                     ' The last two digits of the target are the DIV number, zero-padded. For
                     ' example, DIV 3 with J0011 = 42 adds ",J101103 = 42". The group's middle
@@ -765,6 +766,8 @@ Partial Public Class ClsPrtput
                         sqlString += ",J116115 =  " & objRd("tb2_J0161").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    sqlString = sqlString.Substring(0, nullPos) & (sqlString.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The key comes from the tb1 columns of the same joined row, so the update
                     ' targets the record the join matched: year, prefecture and HCD all equal. The
                     ' year is quoted as text. TCD and HCD are appended as they are read, the way

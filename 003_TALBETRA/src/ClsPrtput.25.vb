@@ -313,6 +313,7 @@ Partial Public Class ClsPrtput
                         strSQL += ",J201015 =  " & "'" + SqlText(reader("tb2_J0010")) + "'"
                     End If
 
+                    Dim nullPos As Integer = strSQL.Length
                     ' Same slot rule as above, here from J0011 into the J2011xx columns. For
                     ' example, DIV 16 goes to J201101 and DIV 30 goes to J201115. Unlike J0010,
                     ' this value goes in unquoted.
@@ -796,6 +797,8 @@ Partial Public Class ClsPrtput
                         strSQL += ",J216115 =  " + reader("tb2_J0161").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    strSQL = strSQL.Substring(0, nullPos) & (strSQL.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' Key values are taken from the tb1 side of the joined row, so each UPDATE
                     ' targets a record that the join found. NENDO is quoted as text, while TCD and
                     ' HCD are concatenated unquoted and compared as numbers. The same three key

@@ -255,11 +255,12 @@ Partial Public Class ClsPrtput
                         strSQL += ",J301015 =  " & "'" + Replace(Rs.Item("tb2_J0010").ToString, "'", "''") + "'"
                     End If
 
+                    Dim nullPos As Integer = strSQL.Length
                     If Rs.Item("tb2_DIV") = 31 Then
                         ' J0011 to J0019 go in unquoted through ToString, so each must print as a
                         ' literal the database accepts for its target column. A null is read as
-                        ' DBNull, whose text is empty. That leaves a clause such as "J301101 =  "
-                        ' with no value, the statement fails, and the whole routine throws.
+                        ' DBNull, whose text is empty. Such a clause is given NULL before the WHERE
+                        ' clause is added.
                         strSQL += ",J301101 =  " + Rs.Item("tb2_J0011").ToString
                     End If
                     If Rs.Item("tb2_DIV") = 32 Then
@@ -629,6 +630,8 @@ Partial Public Class ClsPrtput
                         strSQL += ",J301915 =  " + Rs.Item("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    strSQL = strSQL.Substring(0, nullPos) & (strSQL.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The key comes from the tb1 side of the same joined row, so each statement
                     ' touches only the record that row was joined to. TCD and HCD are appended
                     ' bare, exactly as read.
