@@ -292,6 +292,7 @@ Partial Public Class ClsPrtput
                         strUPDSQL += ",J201015 =  " & "'" & Replace(sqlRead("tb2_J0010").ToString, "'", "''") & "'"
                     End If
 
+                    Dim nullPos As Integer = strUPDSQL.Length
                     ' From J0011 on, values are spliced in bare as their ToString text, with no
                     ' quotes, unlike the J0010 group above.
                     If (sqlRead("tb2_DIV") = 16) Then
@@ -820,6 +821,8 @@ Partial Public Class ClsPrtput
                         strUPDSQL += ",J201915 =  " & sqlRead("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    strUPDSQL = strUPDSQL.Substring(0, nullPos) & (strUPDSQL.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The WHERE clause reuses the key of the row just read, so each UPDATE targets
                     ' only the JISYFINP2 row that the join paired with this DIV row.
                     strUPDSQL += " where NENDO = " & "'" & Replace(sqlRead("tb1_NENDO").ToString, "'", "''") & "'"

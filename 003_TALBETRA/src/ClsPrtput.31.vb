@@ -248,6 +248,7 @@ Partial Public Class ClsPrtput
                         strSQL_u += ",J301015 =  " & "'" + ToSqlText(odrSQL("tb2_J0010")) + "'"
                     End If
 
+                    Dim nullPos As Integer = strSQL_u.Length
                     ' From J0011 onward the values are inserted unquoted, as their ToString text.
                     ' The database must accept that text as a plain number literal.
                     If odrSQL("tb2_DIV") = 31 Then
@@ -627,6 +628,8 @@ Partial Public Class ClsPrtput
                     End If
 
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    strSQL_u = strSQL_u.Substring(0, nullPos) & (strSQL_u.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The where clause uses the key values read from tb1 in this row. NENDO is
                     ' quoted, and TCD and HCD are inserted as bare values. Every JISYFINP3 row
                     ' with that key receives the assignments.

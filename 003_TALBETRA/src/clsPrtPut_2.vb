@@ -268,6 +268,7 @@ Partial Public Class ClsPrtput
                         strSql2 += "," & "J101015 =  " & "'" + OdbcDR("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
+                    Dim nullPos As Integer = strSql2.Length
                     ' From here on the values go in without quotes or apostrophe doubling, so they
                     ' are placed as numeric literals. Only J0010 above is written as a quoted
                     ' string. For example, DIV 12 sends J0011 to J101112.
@@ -685,6 +686,8 @@ Partial Public Class ClsPrtput
                         strSql2 = strSql2 & "," & "J101915 =  " & OdbcDR("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    strSql2 = strSql2.Substring(0, nullPos) & (strSql2.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The key comes from the row just read, so the update lands on the same
                     ' JISYFINP1 record the join matched. NENDO is quoted and escaped as text,
                     ' while TCD and HCD are placed bare as numbers.
