@@ -285,9 +285,10 @@ Partial Public Class ClsPrtput
                         sqlu += ",J101015 =  " & QuoteSqlText(rd("tb2_J0010"))
                     End If
 
+                    Dim nullPos As Integer = sqlu.Length
                     ' J0011 to J0019 are appended unquoted via ToString, so each value must be a
-                    ' non-null number. A DBNull renders as empty text, leaving nothing after "=".
-                    ' The database then rejects the statement and the method throws.
+                    ' number. A DBNull renders as empty text, leaving nothing after "="; such an
+                    ' assignment is given NULL before the WHERE clause is added.
                     If rd("tb2_DIV") = 1 Then
                         sqlu &= ",J101101 =  " & rd("tb2_J0011").ToString
                     End If
@@ -712,6 +713,8 @@ Partial Public Class ClsPrtput
                         sqlu &= ",J101915 =  " & rd("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    sqlu = sqlu.Substring(0, nullPos) & (sqlu.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The keys come from the joined tb1 row, so the UPDATE lands on the report row
                     ' that was read. NENDO is quoted the same way as in the query filter, while
                     ' TCD and HCD are appended as plain numbers.

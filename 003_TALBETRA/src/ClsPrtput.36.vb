@@ -268,6 +268,7 @@ Partial Public Class ClsPrtput
                     If OdbcReader("tb2_DIV") = 30 Then
                         strUPDATE += ",J201015 =  " & "'" + OdbcReader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
+                    Dim nullPos As Integer = strUPDATE.Length
                     ' Group 1: J0011 goes to J2011 plus the slot. Example: DIV 16 writes J201101.
                     If OdbcReader("tb2_DIV") = 16 Then
                         ' From this group on, the value is placed without quotes. The text from
@@ -685,6 +686,8 @@ Partial Public Class ClsPrtput
                     If OdbcReader("tb2_DIV") = 30 Then
                         strUPDATE &= ",J201915 =  " & OdbcReader("tb2_J0019").ToString
                     End If
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    strUPDATE = strUPDATE.Substring(0, nullPos) & (strUPDATE.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The row is chosen by the three tb1 keys, which equal the tb2 keys through
                     ' the join. TCD and HCD are placed unquoted, as numbers.
                     strUPDATE += " where NENDO = " & "'" & OdbcReader("tb1_NENDO") & "'" & " and TCD = " & OdbcReader("tb1_TCD") & " and HCD = " & OdbcReader("tb1_HCD") & ";"

@@ -255,6 +255,7 @@ Partial Public Class ClsPrtput
                     If dr("tb2_DIV") = 45 Then
                         strSQL2 += ",J301015 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
+                    Dim nullPos As Integer = strSQL2.Length
                     If dr("tb2_DIV") = 31 Then
                         ' J0011 and the fields after it are placed into the statement as bare
                         ' text. Each value must therefore render as a valid SQL numeric
@@ -621,6 +622,8 @@ Partial Public Class ClsPrtput
                     If dr("tb2_DIV") = 45 Then
                         strSQL2 += ",J301915 =  " & dr("tb2_J0019").ToString
                     End If
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    strSQL2 = strSQL2.Substring(0, nullPos) & (strSQL2.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The key comes from the same joined row, so only the summary row that
                     ' produced this detail row is updated. TCD and HCD are inserted without
                     ' quotes and are taken to be numeric.

@@ -249,9 +249,10 @@ Partial Public Class ClsPrtput
                     If dtJ07021FZS8("tb2_DIV") = 60 Then
                         Sql_UPDATE += ",J401015 =  " & "'" + Replace(dtJ07021FZS8("tb2_J0010").ToString, "'", "''") + "'"
                     End If
+                    Dim nullPos As Integer = Sql_UPDATE.Length
                     ' From J0011 on, values are appended without quotes, so each must be a
-                    ' non-null value whose text is a valid SQL number. A DBNull renders as an
-                    ' empty string and would leave nothing after the equals sign.
+                    ' value whose text is a valid SQL number. A DBNull renders as an empty
+                    ' string, and that assignment is given NULL before the WHERE clause is added.
                     If dtJ07021FZS8("tb2_DIV") = 46 Then
                         Sql_UPDATE &= ",J401101 =  " & dtJ07021FZS8("tb2_J0011").ToString
                     End If
@@ -621,6 +622,8 @@ Partial Public Class ClsPrtput
                     If dtJ07021FZS8("tb2_DIV") = 60 Then
                         Sql_UPDATE &= ",J401915 =  " & dtJ07021FZS8("tb2_J0019").ToString
                     End If
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    Sql_UPDATE = Sql_UPDATE.Substring(0, nullPos) & (Sql_UPDATE.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The row is targeted by the full join key taken from tb1, so only the
                     ' JISYFINP4 row that produced this reader row changes. TCD and HCD are
                     ' appended unquoted and must render as numbers.
