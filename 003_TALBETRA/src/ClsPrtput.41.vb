@@ -225,6 +225,7 @@ Partial Public Class ClsPrtput
                     If r("tb2_DIV") = 8 Then u = u + ",J101008 =  " + "'" + r("tb2_J0010").ToString.Replace("'", "''") + "'"
                     If r("tb2_DIV") = 9 Then u = u + ",J101009 =  " + "'" + r("tb2_J0010").ToString.Replace("'", "''") + "'"
 
+                    Dim nullPos As Integer = u.Length
                     ' J0011 to J0019 are inserted without quotes, so their text form has to be
                     ' a valid SQL number. DIV is read as Object and compared late-bound,
                     ' because Option Strict is not on in this file.
@@ -319,6 +320,8 @@ Partial Public Class ClsPrtput
                     If r("tb2_DIV") = 8 Then u = u + ",J101908 =  " + r("tb2_J0019").ToString
                     If r("tb2_DIV") = 9 Then u = u + ",J101909 =  " + r("tb2_J0019").ToString
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    u = u.Substring(0, nullPos) & (u.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The key taken from the joined row targets exactly the JISYFINP1 row this
                     ' source row was read from. TCD and HCD are concatenated without quotes
                     ' and go in as numbers. NENDO is quoted and escaped the same way as in the

@@ -247,9 +247,10 @@ Partial Public Class ClsPrtput
                         sql_up = sql_up + ",J201009 =  " & "'" + Replace(dr1("tb2_J0010").ToString, "'", "''") + "'"
                     End If
 
+                    Dim nullPos As Integer = sql_up.Length
                     ' The numeric values are appended unquoted as the reader formats them. They
-                    ' must be non-null numbers, because a null gives empty text and the statement
-                    ' then fails.
+                    ' must be numbers; a null gives empty text, and that assignment is given NULL
+                    ' before the WHERE clause is added.
                     If dr1("tb2_DIV") = 10 Then
                         sql_up = sql_up + ",J201101 =  " & dr1("tb2_J0011").ToString
                     End If
@@ -511,6 +512,8 @@ Partial Public Class ClsPrtput
                         sql_up = sql_up + ",J201909 =  " & dr1("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    sql_up = sql_up.Substring(0, nullPos) & (sql_up.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The update targets the record by the row's own year, TCD and HCD. TCD and
                     ' HCD are inserted unquoted, so they must be numeric.
                     sql_up = sql_up + " where NENDO = " & "'" & Replace(dr1("tb1_NENDO").ToString, "'", "''") & "'" & " and TCD = " & dr1("tb1_TCD") & " and HCD = " & dr1("tb1_HCD") & ";"

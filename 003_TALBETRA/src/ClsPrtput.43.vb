@@ -248,6 +248,7 @@ Partial Public Class ClsPrtput
                         strOK += ",J301009 =  " & "'" + odrTBL("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
+                    Dim nullPos As Integer = strOK.Length
                     ' This and each following group repeat the DIV-to-month rule above with a
                     ' different source column. All nine blocks must be kept in step when a DIV
                     ' value is added or moved.
@@ -541,6 +542,8 @@ Partial Public Class ClsPrtput
                         strOK = strOK & ",J301909 =  " & odrTBL("tb2_J0019").ToString()
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    strOK = strOK.Substring(0, nullPos) & (strOK.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' Each UPDATE is keyed by the NENDO, TCD and HCD of its joined row. One tb2
                     ' row therefore fills one month for one household across all nine groups. If
                     ' several tb2 rows share a household and a DIV, each is applied in turn and

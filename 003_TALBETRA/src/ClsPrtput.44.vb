@@ -242,9 +242,10 @@ Partial Public Class ClsPrtput
                     If dr("tb2_DIV") = 36 Then
                         sqlStr += ",J401009 =  " & "'" & dr("tb2_J0010").ToString.Replace("'", "''") & "'"
                     End If
+                    Dim nullPos As Integer = sqlStr.Length
                     ' Counts are concatenated without quotes, so each value must render as a
-                    ' numeric literal. A null value renders as empty text. That leaves nothing
-                    ' after the equals sign, and the statement will not parse.
+                    ' numeric literal. A null value renders as empty text, and that assignment is
+                    ' given NULL before the WHERE clause is added.
                     If dr("tb2_DIV") = 28 Then
                         sqlStr += ",J401101 =  " & dr("tb2_J0011").ToString
                     End If
@@ -462,6 +463,8 @@ Partial Public Class ClsPrtput
                         sqlStr += ",J401909 =  " & dr("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    sqlStr = sqlStr.Substring(0, nullPos) & (sqlStr.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' NENDO is quoted, but TCD and HCD are inserted bare. Those keys must render
                     ' as numbers, matching how TCD is compared in the select.
                     sqlStr += " where NENDO = " & "'" & dr("tb1_NENDO").ToString.Replace("'", "''") & "'" & " and TCD = " & dr("tb1_TCD") & " and HCD = " & dr("tb1_HCD") & ";"
