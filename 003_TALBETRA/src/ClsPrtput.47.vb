@@ -215,10 +215,9 @@ Partial Public Class ClsPrtput
                 ' only one line fires, and the UPDATE sets nine columns besides NENDO. The target
                 ' name is J10, then the last digit of the source column, then DIV as two digits.
                 ' For DIV 3, J0010 goes to J101003, J0011 to J101103 and J0019 to J101903. Only
-                ' J0010 is wrapped in quotes. J0011 to J0019 are appended bare, so each must be
-                ' non-null and render as a numeric literal. A DBNull gives an empty string from
-                ' ToString(), which leaves an assignment with no value and makes the UPDATE fail
-                ' into the Catch.
+                ' J0010 is wrapped in quotes. J0011 to J0019 are appended bare, so each must
+                ' render as a numeric literal. A DBNull gives an empty string from ToString(),
+                ' and that assignment is given NULL before the WHERE clause is added.
                 While dtPrtput.Read()
 
                     '前処理の作成
@@ -239,6 +238,7 @@ Partial Public Class ClsPrtput
                     If dtPrtput("tb2_DIV") = 7 Then tmp += ",J101007 =  " & "'" + dtPrtput("tb2_J0010").ToString.Replace("'", "''") + "'"
                     If dtPrtput("tb2_DIV") = 8 Then tmp += ",J101008 =  " & "'" + dtPrtput("tb2_J0010").ToString.Replace("'", "''") + "'"
                     If dtPrtput("tb2_DIV") = 9 Then tmp += ",J101009 =  " & "'" + dtPrtput("tb2_J0010").ToString.Replace("'", "''") + "'"
+                    Dim nullPos As Integer = tmp.Length
                     '次は数量関連
                     If dtPrtput("tb2_DIV") = 1 Then tmp += ",J101101 =  " & dtPrtput("tb2_J0011").ToString()
                     If dtPrtput("tb2_DIV") = 2 Then tmp += ",J101102 =  " & dtPrtput("tb2_J0011").ToString()
@@ -330,6 +330,8 @@ Partial Public Class ClsPrtput
                     If dtPrtput("tb2_DIV") = 8 Then tmp += ",J101908 =  " & dtPrtput("tb2_J0019").ToString()
                     If dtPrtput("tb2_DIV") = 9 Then tmp += ",J101909 =  " & dtPrtput("tb2_J0019").ToString()
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    tmp = tmp.Substring(0, nullPos) & (tmp.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The WHERE uses the tb1 key of the current reader row, which equals the tb2
                     ' key through the join. Each UPDATE therefore targets the JISYFINP1 rows that
                     ' produced this reader row. If several rows share NENDO, TCD and HCD, all of

@@ -251,6 +251,7 @@ Partial Public Class ClsPrtput
                         SqlWkUpd += ",J201009 =  " & "'" + Replace(myReader.Item("tb2_J0010").ToString, "'", "''") + "'"
                     End If
 
+                    Dim nullPos As Integer = SqlWkUpd.Length
                     ' J0011 to J0019 are written without quotes, so they must hold numeric text.
                     ' Only J0010 is quoted and has its quotes escaped.
                     If myReader.Item("tb2_DIV") = 10 Then
@@ -505,6 +506,8 @@ Partial Public Class ClsPrtput
                         SqlWkUpd += ",J201909 =  " & myReader.Item("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    SqlWkUpd = SqlWkUpd.Substring(0, nullPos) & (SqlWkUpd.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The target row is found by the key read from tb1, the same three columns the
                     ' join used. Every JISYFINP2 row with this NENDO, TCD and HCD gets the values.
                     SqlWkUpd += " where NENDO = '" & Replace(myReader.Item("tb1_NENDO").ToString, "'", "''") & "'"

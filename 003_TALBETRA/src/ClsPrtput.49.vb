@@ -250,6 +250,7 @@ Partial Public Class ClsPrtput
                         sSQLU += ",J301009 =  " & "'" + Replace(dcls("tb2_J0010").ToString, "'", "''") + "'"
                     End If
 
+                    Dim nullPos As Integer = sSQLU.Length
                     '20
                     If dcls("tb2_DIV") = 19 Then
                         ' Because the WHERE clause limits DIV to 19..27, exactly one branch
@@ -489,6 +490,8 @@ Partial Public Class ClsPrtput
                         sSQLU += ",J301909 =  " & dcls("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    sSQLU = sSQLU.Substring(0, nullPos) & (sSQLU.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The key values come from the row just read, so the UPDATE targets exactly
                     ' the JISYFINP3 row that supplied them. TCD and HCD are written unquoted, like
                     ' the TCD filter in the SELECT.

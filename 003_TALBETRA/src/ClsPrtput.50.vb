@@ -242,11 +242,11 @@ Partial Public Class ClsPrtput
                         sUpdate += ",J401009 =  " & "'" + Replace(myReader("tb2_J0010").ToString, "'", "''") + "'"
                     End If
 
+                    Dim nullPos As Integer = sUpdate.Length
                     If myReader("tb2_DIV") = 28 Then
                         ' Values from here on are written without quotes, so they must come
                         ' out of ToString as plain numbers. A NULL becomes an empty string,
-                        ' which leaves nothing after the equals sign. The UPDATE then fails
-                        ' and the routine ends through the Catch.
+                        ' and that assignment is given NULL before the WHERE clause is added.
                         sUpdate = sUpdate & ",J401101 =  " & myReader("tb2_J0011").ToString
                     End If
                     If myReader("tb2_DIV") = 29 Then
@@ -470,6 +470,8 @@ Partial Public Class ClsPrtput
                         sUpdate = sUpdate & ",J401909 =  " & myReader("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    sUpdate = sUpdate.Substring(0, nullPos) & (sUpdate.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The record is located by the key of the joined tb1 row. NENDO is quoted
                     ' with apostrophes doubled. TCD and HCD are written unquoted, so they must
                     ' be numeric.
