@@ -269,13 +269,13 @@ Partial Public Class ClsPrtput
                         sqlupdate += ",J101009 =  " & "'" + Replace(dr("tb2_J0010").ToString, "'", "''") + "'"
                     End If
 
+                    Dim nullPos As Integer = sqlupdate.Length
                     '実績工事数量又は
                     '申請住戸数
                     If dr("tb2_DIV") = 1 Then
-                        ' J0011 to J0019 are appended without quotes, so each value must be
-                        ' non-null and its ToString must be a literal the database accepts. A
-                        ' DBNull gives an empty string, which leaves "J101101 =" with no value;
-                        ' the UPDATE then fails and the whole run ends through the Catch. Numeric
+                        ' J0011 to J0019 are appended without quotes, so each value's ToString
+                        ' must be a literal the database accepts. A DBNull gives an empty string,
+                        ' and that assignment is given NULL before the WHERE clause is added. Numeric
                         ' values are formatted by ToString under the current culture.
                         sqlupdate += ",J101101 =  " + dr("tb2_J0011").ToString
                     End If
@@ -540,6 +540,8 @@ Partial Public Class ClsPrtput
                         sqlupdate += ",J101909 =  " + dr("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    sqlupdate = sqlupdate.Substring(0, nullPos) & (sqlupdate.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' TCD and HCD are appended bare, so they must be numeric. NENDO is quoted and
                     ' escaped the same way as in the SELECT.
                     sqlupdate += " where NENDO = '" & Replace(dr("tb1_NENDO").ToString, "'", "''") & "'" & " and TCD = " & dr("tb1_TCD") & " and HCD = " & dr("tb1_HCD") & ";"

@@ -249,16 +249,15 @@ Partial Public Class ClsPrtput
                     End If
 
 
+                    Dim nullPos As Integer = strECått.Length
                     ' From here on each group repeats the same nine-way mapping with a different
                     ' source column: J0011 to J201101..J201109, J0012 to J201201..J201209, and so
                     ' on up to J0019 to J201901..J201909. Only slots 01 to 09 of each group are
                     ' written, so slots 10 to 15 keep their stored values. Example: a row with DIV
                     ' 15 sets J201106 from J0011 and J201906 from J0019.
                     If rc2("tb2_DIV") = 10 Then
-                        ' The value is appended unquoted. It must be non-null, because DBNull
-                        ' converts to an empty string and leaves "J201101 = " with nothing after
-                        ' it. The UPDATE then fails, and the error surfaces through the Catch
-                        ' below.
+                        ' The value is appended unquoted. DBNull converts to an empty string,
+                        ' and that assignment is given NULL before the WHERE clause is added.
                         strECått &= ",J201101 =  " & "" & rc2("tb2_J0011").ToString
                     End If
                     If rc2("tb2_DIV") = 11 Then
@@ -524,6 +523,8 @@ Partial Public Class ClsPrtput
                         strECått &= ",J201909 =  " & "" & rc2("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    strECått = strECått.Substring(0, nullPos) & (strECått.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The WHERE clause uses the tb1 key values of the current row, so exactly the
                     ' joined record is changed. NENDO is quoted as text, while TCD and HCD are
                     ' appended bare and must be numeric.

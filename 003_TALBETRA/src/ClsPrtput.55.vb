@@ -229,6 +229,7 @@ Partial Public Class ClsPrtput
                     If rd("tb2_DIV") = 27 Then
                         usql += ",J301009 =  " & "'" & rd("tb2_J0010").ToString.Replace("'", "''") & "'"
                     End If
+                    Dim nullPos As Integer = usql.Length
                     ' From here on, J0011 to J0019 are concatenated without quotes. Each one must
                     ' convert to text that the database accepts as a literal for its column.
                     If rd("tb2_DIV") = 19 Then
@@ -457,6 +458,8 @@ Partial Public Class ClsPrtput
                         usql += ",J301909 =  " & rd("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    usql = usql.Substring(0, nullPos) & (usql.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The target row is located by the key values read back from tb1, not by the
                     ' global year and prefecture. TCD and HCD are placed unquoted, so both must be
                     ' numeric.

@@ -245,6 +245,7 @@ Partial Public Class ClsPrtput
                     If rs("tb2_DIV") = 36 Then
                         ls_UpdateSQL += ",J401009 =  " & "'" + J07024FS8_SqlText(rs("tb2_J0010")) + "'"
                     End If
+                    Dim nullPos As Integer = ls_UpdateSQL.Length
                     If rs("tb2_DIV") = 28 Then
                         ' Numeric groups are appended as their ToString text with no quotes. The
                         ' text form of the value must therefore read as an SQL literal in the
@@ -466,6 +467,8 @@ Partial Public Class ClsPrtput
                     If rs("tb2_DIV") = 36 Then
                         ls_UpdateSQL += ",J401909 =  " + rs("tb2_J0019").ToString
                     End If
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    ls_UpdateSQL = ls_UpdateSQL.Substring(0, nullPos) & (ls_UpdateSQL.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The WHERE uses the same three keys as the join, so each UPDATE targets the
                     ' JISYFINP4 rows that produced this joined row. NENDO is quoted and escaped,
                     ' while TCD and HCD are inserted as bare literals.
