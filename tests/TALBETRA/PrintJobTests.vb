@@ -273,4 +273,26 @@ Public Class PrintRuleTests
         Assert.Equal("健診", TestDb.Value("SELECT J401001 FROM JISYFINP4 WHERE TCD = 66 AND HCD = 141"))
     End Sub
 
+    ''' <summary>J07011FZ（様070110F の Z 版）：FZS1 が保険者の行を作り、FZS5 が金額の空の事業（DIV 1）を印刷ワークに写す（空の金額は NULL）</summary>
+    <Fact>
+    Public Sub J07011FZS_空の金額の事業()
+        Dim nendo As New Date(2022, 1, 1)
+        TestDb.Exec("DELETE FROM JISY08F121Z WHERE TCD = 62")
+        TestDb.Exec("INSERT INTO JISY08F121Z (NENDO, TCD, HCD, DIV, J0010, J0011, J0012) VALUES (?, 62, 141, 1, ?, NULL, 12)", nendo, "健診")
+        Dim pt As New ClsPrtput With {.gdsn = "kokuho"}
+        pt.Open()
+        Try
+            pt.gﾈﾝﾄﾞ = nendo
+            pt.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = 62
+            pt.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = 141
+            pt.J07011FZS1(0)
+            pt.J07011FZS5()
+        Finally
+            pt.Close()
+            TestDb.Exec("DELETE FROM JISY08F121Z WHERE TCD = 62")
+        End Try
+        Assert.Equal("健診", TestDb.Value("SELECT J101001 FROM JISYFINP1 WHERE TCD = 62 AND HCD = 141"))
+        Assert.Equal(12D, CDec(TestDb.Value("SELECT J101201 FROM JISYFINP1 WHERE TCD = 62 AND HCD = 141")))
+    End Sub
+
 End Class
