@@ -235,6 +235,7 @@ Partial Public Class ClsPrtput
                         sqlUpdate += ",J201009 =  " & "'" + dbReader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
+                    Dim numStart As Integer = sqlUpdate.Length
                     '*****************以下 tb2_J0011をセット
 
                     If dbReader("tb2_DIV") = 10 Then
@@ -571,6 +572,8 @@ Partial Public Class ClsPrtput
                     End If
 
 
+                    ' A numeric assignment left with no value is written as NULL.
+                    sqlUpdate = sqlUpdate.Substring(0, numStart) & System.Text.RegularExpressions.Regex.Replace(sqlUpdate.Substring(numStart), "=  (?=,|$)", "=  NULL")
                     sqlUpdate += " where NENDO = '" & dbReader("tb1_NENDO") & "'" _
                               & " and TCD = " & dbReader("tb1_TCD") _
                               & " and HCD = " & dbReader("tb1_HCD") & ";"
