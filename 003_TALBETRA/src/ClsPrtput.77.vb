@@ -264,6 +264,7 @@ Partial Public Class ClsPrtput
                             wkIns = wkIns + (",J101009 =  " & ("'" + Replace(.Item("tb2_J0010").ToString, "'", "''") + "'"))
                         End If
 
+                        Dim numStart As Integer = wkIns.Length
                         ' From here on, the value's ToString text goes into the statement
                         ' unquoted, so it has to read as a SQL numeric literal. For example, a
                         ' value of 1234 becomes ",J101101 =  1234".
@@ -600,6 +601,8 @@ Partial Public Class ClsPrtput
                                 + ",J101909 =  " + .Item("tb2_J0019").ToString
                         End If
 
+                        ' A numeric assignment left with no value is written as NULL.
+                        wkIns = wkIns.Substring(0, numStart) & System.Text.RegularExpressions.Regex.Replace(wkIns.Substring(numStart), "=  (?=,|$)", "=  NULL")
                         ' The key is taken from the same joined row, so the update lands on the
                         ' summary row the values were joined to. NENDO is quoted with doubled
                         ' single quotes, as in the SET list, while TCD and HCD are written as

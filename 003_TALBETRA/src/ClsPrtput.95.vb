@@ -225,9 +225,10 @@ Partial Public Class ClsPrtput
                     If dr("tb2_DIV") = 27 Then
                         upd += ",J301009 =  " & "'" + Replace(dr("tb2_J0010").ToString, "'", "''") + "'"
                     End If
+                    Dim numStart As Integer = upd.Length
                     ' From here on, values are inserted unquoted, so J0011 to J0019 must format as
                     ' numbers. A null value formats as an empty string, which leaves "J301101 = ,"
-                    ' in the statement, and the database rejects it.
+                    ' in the statement, so such an assignment is written as NULL below.
                     If dr("tb2_DIV") = 19 Then
                         upd += ",J301101 =  " & dr("tb2_J0011").ToString
                     End If
@@ -446,6 +447,8 @@ Partial Public Class ClsPrtput
                         upd += ",J301909 =  " & dr("tb2_J0019").ToString
                     End If
 
+                    ' A numeric assignment left with no value is written as NULL.
+                    upd = upd.Substring(0, numStart) & System.Text.RegularExpressions.Regex.Replace(upd.Substring(numStart), "=  (?=,|$)", "=  NULL")
                     ' The key values come from the tb1 side of the same row. TCD and HCD are
                     ' unquoted and must format as numbers.
                     upd += " where NENDO = " & "'" & Replace(dr("tb1_NENDO").ToString, "'", "''") & "'" _

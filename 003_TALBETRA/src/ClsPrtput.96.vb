@@ -235,10 +235,10 @@ Partial Public Class ClsPrtput
                     If r.Item("tb2_DIV") = 36 Then
                         SQLs += ",J401009 =  " & "'" + r.Item("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
+                    Dim numStart As Integer = SQLs.Length
                     ' J0011 through J0019 are appended without quotes, so their text must be a
                     ' valid SQL number. A null renders as empty text, which leaves "=  ," in
-                    ' the statement; the UPDATE then fails and the exception leaves through
-                    ' the Catch.
+                    ' the statement, so such an assignment is written as NULL below.
                     If r.Item("tb2_DIV") = 28 Then
                         SQLs += ",J401101 =  " & r.Item("tb2_J0011").ToString
                     End If
@@ -463,6 +463,8 @@ Partial Public Class ClsPrtput
                         SQLs += ",J401909 =  " & r.Item("tb2_J0019").ToString
                     End If
 
+                    ' A numeric assignment left with no value is written as NULL.
+                    SQLs = SQLs.Substring(0, numStart) & System.Text.RegularExpressions.Regex.Replace(SQLs.Substring(numStart), "=  (?=,|$)", "=  NULL")
                     ' The row is matched by the keys read from tb1, not by gﾈﾝﾄﾞ or
                     ' gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ. TCD and HCD are appended bare, so they must render as
                     ' numbers.
