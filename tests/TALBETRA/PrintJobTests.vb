@@ -295,4 +295,34 @@ Public Class PrintRuleTests
         Assert.Equal(12D, CDec(TestDb.Value("SELECT J101201 FROM JISYFINP1 WHERE TCD = 62 AND HCD = 141")))
     End Sub
 
+    ''' <summary>様式７－３（２）・（５）附表の FS6：金額が空（NULL）の行も、事業名と他の金額が印刷ワーク JISYFINP2 に写る</summary>
+    <Theory>
+    <InlineData("JISY08F111")>
+    <InlineData("JISY08F31A")>
+    Public Sub FS6_空の金額の行も印刷ワークに写る(ByVal src As String)
+        Dim nendo As New Date(2022, 1, 1)
+        TestDb.Exec("DELETE FROM " & src & " WHERE TCD = 63")
+        TestDb.Exec("INSERT INTO " & src & " (NENDO, TCD, HCD, DIV) VALUES (?, 63, 163, 1)", nendo)
+        TestDb.Exec("INSERT INTO " & src & " (NENDO, TCD, HCD, DIV, J0010, J0011, J0012) VALUES (?, 63, 163, 10, ?, NULL, 7)", nendo, "健診")
+        Dim pt As New ClsPrtput With {.gdsn = "kokuho"}
+        pt.Open()
+        Try
+            pt.gﾈﾝﾄﾞ = nendo
+            pt.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = 63
+            pt.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = 163
+            If src = "JISY08F111" Then
+                pt.J07032FS2(0)
+                pt.J07032FS6()
+            Else
+                pt.J07035FS2(0)
+                pt.J07035FS6()
+            End If
+        Finally
+            pt.Close()
+            TestDb.Exec("DELETE FROM " & src & " WHERE TCD = 63")
+        End Try
+        Assert.Equal("健診", TestDb.Value("SELECT J201001 FROM JISYFINP2 WHERE TCD = 63 AND HCD = 163"))
+        Assert.Equal(7D, CDec(TestDb.Value("SELECT J201201 FROM JISYFINP2 WHERE TCD = 63 AND HCD = 163")))
+    End Sub
+
 End Class
