@@ -382,6 +382,7 @@ Partial Public Class ClsSumm
             ' the inner one.
             Throw New Exception("JB61集85 " & ex.Message, ex)
         Finally
+            If IDR2 IsNot Nothing Then IDR2.Dispose()
             If IDR1 IsNot Nothing Then IDR1.Dispose()
         End Try
 

@@ -308,6 +308,7 @@ Partial Public Class ClsSumm
             ' Prefixes the method name and keeps the original exception as the inner one.
             Throw New Exception("JB62集2 " & ex.Message, ex)
         Finally
+            If rs1 IsNot Nothing Then rs1.Dispose()
             If rs IsNot Nothing Then rs.Dispose()
         End Try
 

@@ -304,6 +304,7 @@ Partial Public Class ClsSumm
             ' the inner exception.
             Throw New Exception("JB62集3 " & ex.Message, ex)
         Finally
+            If rs2 IsNot Nothing Then rs2.Dispose()
             If rs IsNot Nothing Then rs.Dispose()
         End Try
     End Function

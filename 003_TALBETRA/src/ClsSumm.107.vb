@@ -243,6 +243,7 @@ Partial Public Class ClsSumm
             ' InnerException.
             Throw New Exception("JB62集45" & " " & Ex.Message, Ex)
         Finally
+            If dr3 IsNot Nothing Then dr3.Dispose()
             If dr2 IsNot Nothing Then dr2.Dispose()
         End Try
     End Function

@@ -195,6 +195,7 @@ Partial Public Class ClsSumm
             Throw New Exception("JB62集5 " & ex.Message, ex)
 
         Finally
+            If dr2 IsNot Nothing Then dr2.Dispose()
             If dr1 IsNot Nothing Then dr1.Dispose()
 
         End Try

@@ -289,6 +289,7 @@ Partial Public Class ClsSumm
             ' the inner exception.
             Throw New Exception("JB62集75 " & ex.Message, ex)
         Finally
+            If drJB62_2 IsNot Nothing Then drJB62_2.Dispose()
             If drJB62 IsNot Nothing Then drJB62.Dispose()
         End Try
 DBClose:

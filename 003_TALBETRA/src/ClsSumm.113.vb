@@ -281,6 +281,7 @@ Partial Public Class ClsSumm
             ' the inner exception.
             Throw New Exception("JB62集85 " & ex.Message, ex)
         Finally
+            If MyDset2 IsNot Nothing Then MyDset2.Dispose()
             If MyDset IsNot Nothing Then MyDset.Dispose()
         End Try
     End Function

@@ -218,6 +218,7 @@ Partial Public Class ClsSumm
             ' inner exception.
             Throw New Exception("JB62集9 " & ex.Message, ex)
         Finally
+            If rsU IsNot Nothing Then rsU.Dispose()
             If rs IsNot Nothing Then rs.Dispose()
         End Try
         Return flg

@@ -197,6 +197,7 @@ Partial Public Class ClsSumm
             ' inner one.
             Throw New Exception("JB81集3 " & ex.Message, ex)
         Finally
+            If dao02 IsNot Nothing Then dao02.Dispose()
             If dao0 IsNot Nothing Then dao0.Dispose()
         End Try
 

@@ -502,6 +502,7 @@ Partial Public Class ClsSumm
         Catch ex As Exception
             Throw New Exception("J01公集2 " + ex.Message, ex)
         Finally
+            If drdr2 IsNot Nothing Then drdr2.Dispose()
             If drdr IsNot Nothing Then drdr.Dispose()
 
         End Try
