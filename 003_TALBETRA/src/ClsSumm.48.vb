@@ -110,7 +110,8 @@ Partial Public Class ClsSumm
             ' inner exception.
             Throw New Exception("JK41B公集2 " + ex.Message(), ex) 'エラーをスロー
         Finally
-            ' Runs on both success and failure, so the outer reader is always released.
+            ' Runs on both success and failure, so both readers are always released.
+            If dr1 IsNot Nothing Then dr1.Dispose()
             If dr IsNot Nothing Then dr.Dispose()
         End Try
 
@@ -400,6 +401,7 @@ Partial Public Class ClsSumm
         Catch ex As Exception
             Throw New Exception("JK41公集2 " + ex.Message(), ex) 'エラーをスロー
         Finally
+            If dr1 IsNot Nothing Then dr1.Dispose()
             If dr IsNot Nothing Then dr.Dispose()
         End Try
     End Function
