@@ -221,11 +221,14 @@ Partial Public Class ClsSumm
                 End If
 
             End If
-            myReader.Dispose()
 
         Catch ex As Exception
             Throw New Exception("Refer2 " & ex.Message, ex)
 
+        Finally
+            If myReader IsNot Nothing Then
+                myReader.Dispose()
+            End If
         End Try
 
         Refer2 = decRtn
