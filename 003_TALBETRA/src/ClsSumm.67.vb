@@ -180,10 +180,10 @@ Partial Public Class ClsSumm
                     insertSql += "," & dtlRdr("tb1_HCD") 'HCD
                     insertSql += "," & wkDiv  'DIV
                     insertSql += ",'" & schkey & "'" 'CHKKEY
-                    insertSql += "," & dtlRdr("tb1_J0081") 'JB0012
-                    insertSql += "," & dtlRdr("tb1_J0082") 'JB0013
-                    insertSql += "," & dtlRdr("tb1_J0083") 'JB0014
-                    insertSql += "," & dtlRdr("tb1_J0084") 'JB0015
+                    insertSql += "," & JB401Val(dtlRdr("tb1_J0081")) 'JB0012
+                    insertSql += "," & JB401Val(dtlRdr("tb1_J0082")) 'JB0013
+                    insertSql += "," & JB401Val(dtlRdr("tb1_J0083")) 'JB0014
+                    insertSql += "," & JB401Val(dtlRdr("tb1_J0084")) 'JB0015
                     insertSql += ");"
 
                     db.ExecuteSql(insertSql)
@@ -252,10 +252,10 @@ Partial Public Class ClsSumm
                     insertSql += "," & dtlRdr("tb1_HCD") 'HCD
                     insertSql += "," & wkDiv  'DIV
                     insertSql += ",'" & schkey & "'" 'CHKKEY
-                    insertSql += "," & dtlRdr("tb1_J0081") 'JB0012
-                    insertSql += "," & dtlRdr("tb1_J0082") 'JB0013
-                    insertSql += "," & dtlRdr("tb1_J0083") 'JB0014
-                    insertSql += "," & dtlRdr("tb1_J0084") 'JB0015
+                    insertSql += "," & JB401Val(dtlRdr("tb1_J0081")) 'JB0012
+                    insertSql += "," & JB401Val(dtlRdr("tb1_J0082")) 'JB0013
+                    insertSql += "," & JB401Val(dtlRdr("tb1_J0083")) 'JB0014
+                    insertSql += "," & JB401Val(dtlRdr("tb1_J0084")) 'JB0015
                     insertSql += ");"
 
                     db.ExecuteSql(insertSql)
@@ -322,10 +322,10 @@ Partial Public Class ClsSumm
                     insertSql += "," & dtlRdr("tb1_HCD") 'HCD
                     insertSql += "," & wkDiv  'DIV
                     insertSql += ",'" & schkey & "'" 'CHKKEY
-                    insertSql += "," & dtlRdr("tb1_J0091") 'JB0012
-                    insertSql += "," & dtlRdr("tb1_J0092") 'JB0013
-                    insertSql += "," & dtlRdr("tb1_J0093") 'JB0014
-                    insertSql += "," & dtlRdr("tb1_J0094") 'JB0015
+                    insertSql += "," & JB401Val(dtlRdr("tb1_J0091")) 'JB0012
+                    insertSql += "," & JB401Val(dtlRdr("tb1_J0092")) 'JB0013
+                    insertSql += "," & JB401Val(dtlRdr("tb1_J0093")) 'JB0014
+                    insertSql += "," & JB401Val(dtlRdr("tb1_J0094")) 'JB0015
                     insertSql += ");"
 
                     db.ExecuteSql(insertSql)
