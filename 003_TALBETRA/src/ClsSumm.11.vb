@@ -31,13 +31,13 @@ Partial Public Class ClsSumm
 
         ''***** 中間更新 ******
         w_sqlsyu = "delete from JISY0812公"
-        ' The delete covers every row for the year, the prefecture and the insurer number held in
-        ' gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ. It runs as a statement of its own before the select and the insert. If
+        ' The delete covers every row for the year, the prefecture and HCD 999, the row the
+        ' insert below writes. It runs as a statement of its own before the select and the insert. If
         ' anything after it throws, the deleted rows are already gone and are not restored here.
         w_sqlsyu = w_sqlsyu & _
                         " where nendo = '" & gﾈﾝﾄﾞ & _
                         "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & _
-                        " and hcd = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & ";"
+                        " and hcd = " & 999 & ";"
 
 
         '' 項目を取得

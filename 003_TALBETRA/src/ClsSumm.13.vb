@@ -30,9 +30,9 @@ Partial Public Class ClsSumm
 
         '作業テーブルのデータを削除
         Dim deleteSQL As String = "delete from JISY0812A公"
-        ' The insert below writes HCD 999, so this delete removes that row only when gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
-        ' is 999. tcd and hcd are written unquoted and compared as numbers.
-        deleteSQL &= " where nendo = '" & gﾈﾝﾄﾞ & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " and hcd = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & ";"
+        ' The insert below writes HCD 999, the row this delete removes. tcd and hcd are written
+        ' unquoted and compared as numbers.
+        deleteSQL &= " where nendo = '" & gﾈﾝﾄﾞ & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " and hcd = " & 999 & ";"
 
         '39市町を保険者から取得
         Dim selectSQL As String = "select "

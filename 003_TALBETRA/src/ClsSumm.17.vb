@@ -27,8 +27,8 @@ Partial Public Class ClsSumm
 
         '-- JISY0923 削除 ------------------------------------------------------------------------
         Dim wDelSql As String = "delete from JISY0923公"
-        ' The delete keys on year, prefecture and the current insurer number, not on CHKKEY.
-        wDelSql = wDelSql & " where nendo = '" & gﾈﾝﾄﾞ & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " and hcd = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & ";"
+        ' The delete keys on year, prefecture and HCD 999, the row the insert writes, not on CHKKEY.
+        wDelSql = wDelSql & " where nendo = '" & gﾈﾝﾄﾞ & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " and hcd = " & 999 & ";"
 
         Dim Selsql As String = "select "
         Selsql &= " NENDO as tb1_NENDO "

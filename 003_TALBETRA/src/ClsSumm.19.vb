@@ -21,7 +21,7 @@ Partial Public Class ClsSumm
         Dim delsql As String = "delete from JISY0822公"
         ' The delete runs before the aggregate. When no facility qualifies, the old row is removed
         ' and nothing is written back.
-        delsql &= " where nendo = '" & gﾈﾝﾄﾞ & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString() & " and hcd = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & ";"
+        delsql &= " where nendo = '" & gﾈﾝﾄﾞ & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString() & " and hcd = " & 999 & ";"
 
         Dim sql As String
 

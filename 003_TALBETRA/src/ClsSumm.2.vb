@@ -33,9 +33,8 @@ Partial Public Class ClsSumm
         ' depends on NENDO being stored in that same form.
         sqlX5 += " where nendo = '" & gﾈﾝﾄﾞ & "'"
         sqlX5 += " and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString()
-        ' The insert below always writes HCD 999. The old total is only removed when gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
-        ' is 999.
-        sqlX5 += " and hcd = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
+        ' The insert below always writes HCD 999, the old total removed here.
+        sqlX5 += " and hcd = " & 999
         sqlX5 += " and div = " & gdiv & ";"
 
         Dim sql As String

@@ -19,12 +19,12 @@ Partial Public Class ClsSumm
         Dim SqlStr1 As String
         Dim InsSqlstr As String
 
-        ' The delete is scoped by year, prefecture and gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ. The row inserted below always
-        ' carries HCD 999.
+        ' The delete is scoped by year, prefecture and HCD 999, which the row inserted below always
+        ' carries.
         DelSqlstr = "delete from JISY0832公"
         DelSqlstr = DelSqlstr & " where nendo = '" & gﾈﾝﾄﾞ & "' and tcd = " & _
                                                       gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " and hcd = " & _
-                                                      gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & ";"
+                                                      999 & ";"
 
         ' Every summed column is aliased with a tb1_ prefix because the reader fetches values by
         ' those aliases. Adding a column here also needs a matching w_ variable and insert entry,

@@ -24,7 +24,7 @@ Partial Public Class ClsSumm
         ' The old summary row is deleted before the totals are read. If no branch office
         ' qualifies, the insert below is skipped, the old row stays deleted and no new row
         ' replaces it. Nothing in this method undoes the delete if a later step throws.
-        sCmd2 = sCmd2 & " where nendo = '" & (gﾈﾝﾄﾞ) & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " and hcd = " & (gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) & ";"
+        sCmd2 = sCmd2 & " where nendo = '" & (gﾈﾝﾄﾞ) & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " and hcd = " & 999 & ";"
 
         '集計対象 都道府県
         sSql2 = "select "

@@ -34,9 +34,9 @@ Partial Public Class ClsSumm
 
         'データ削除（指定された保険者のみ）
         sqlstr = "delete from JISY0933公"
-        ' The delete matches on hcd = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, but the insert always writes HCD 999. A rerun
-        ' replaces the earlier row only when that value matches the stored HCD.
-        sqlstr += " where nendo = '" & gﾈﾝﾄﾞ & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString() & " and hcd = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & ";"
+        ' The delete matches on hcd 999, the HCD the insert always writes, so a rerun replaces
+        ' the earlier row.
+        sqlstr += " where nendo = '" & gﾈﾝﾄﾞ & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString() & " and hcd = " & 999 & ";"
 
         'データ抽出SQL
         strsql = "select "

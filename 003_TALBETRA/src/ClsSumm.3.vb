@@ -22,7 +22,7 @@ Partial Public Class ClsSumm
         Dim strSQL_Insert As String
 
         strSQL_Del = "delete from JISY06公"
-        strSQL_Del += " where nendo = '" & gﾈﾝﾄﾞ & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString() & " and hcd = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & " and div = " & gdiv & ";"
+        strSQL_Del += " where nendo = '" & gﾈﾝﾄﾞ & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString() & " and hcd = " & 999 & " and div = " & gdiv & ";"
 
         strSQL_Select = "select "
         strSQL_Select += " NENDO as tb1_NENDO "

@@ -19,9 +19,9 @@ Partial Public Class ClsSumm
         gchkkey = gﾈﾝﾄﾞ.ToString("yyyy") & "000000" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString("d2") & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("d3") & gdiv.ToString("d2")
 
         sqlstring = "delete from JISY0823公"
-        ' Removes the existing public summary row for this year, prefecture and insurer number so
-        ' it can be rebuilt below.
-        sqlstring = sqlstring & " where nendo = '" & gﾈﾝﾄﾞ & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " and hcd = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & ";"
+        ' Removes the existing public summary row for this year, prefecture and HCD 999 so it can
+        ' be rebuilt below.
+        sqlstring = sqlstring & " where nendo = '" & gﾈﾝﾄﾞ & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " and hcd = " & 999 & ";"
 
         sql = "select "
         sql = sql & " NENDO as tb1_NENDO "
@@ -397,8 +397,8 @@ Partial Public Class ClsSumm
                 ' No month is stored on this row.
                 sql = sql & ",null"
                 sql += "," & dr("tb1_TCD")
-                ' The inserted row always carries HCD 999, whatever insurer number the delete and
-                ' the check key used.
+                ' The inserted row always carries HCD 999, the HCD the delete matches, whatever
+                ' insurer number the check key used.
                 sql = sql & "," & 999
                 sql = sql & "," & gdiv
                 sql = sql & ",'" & gchkkey & "'"

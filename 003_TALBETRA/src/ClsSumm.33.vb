@@ -27,9 +27,9 @@ Partial Public Class ClsSumm
         '2017/07/21 仕様対応 ---------------------------------------------------------------------------- END
 
         strUpsSql = "delete from JISY0833公"
-        ' The delete matches hcd against gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, while the insert below always writes HCD as
-        ' 999. The new row only takes the old row's place when the two agree.
-        strUpsSql = strUpsSql & " where nendo = '" & gﾈﾝﾄﾞ & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " and hcd = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & ";"
+        ' The delete matches hcd 999, the HCD the insert below always writes, so the new row takes
+        ' the old row's place.
+        strUpsSql = strUpsSql & " where nendo = '" & gﾈﾝﾄﾞ & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " and hcd = " & 999 & ";"
 
         strSql = "select "
         strSql += " NENDO as tb1_NENDO "

@@ -23,7 +23,7 @@ Partial Public Class ClsSumm
 
         'Del Ins する
         Dim sqldel As String = "delete from JISY0814公"
-        sqldel = sqldel & " where nendo = '" & gﾈﾝﾄﾞ & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString() & " and hcd = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & ";"
+        sqldel = sqldel & " where nendo = '" & gﾈﾝﾄﾞ & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString() & " and hcd = " & 999 & ";"
 
         '組替元テーブルのSELECT
         sql = "select "
@@ -143,9 +143,8 @@ Partial Public Class ClsSumm
                     "group by nendo, tcd;"
         Try
             ' The delete runs before the select. When no row qualifies, nothing is inserted after
-            ' it and the function still returns True. It removes rows with hcd = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ,
-            ' while the insert writes HCD 999. The two therefore refer to the same row only when
-            ' gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ is 999.
+            ' it and the function still returns True. It removes rows with hcd 999, the HCD the
+            ' insert writes.
             db.ExecuteSql(sqldel)
 
             myDR = db.ExecuteSql2(sql)

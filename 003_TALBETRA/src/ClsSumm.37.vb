@@ -22,7 +22,7 @@ Partial Public Class ClsSumm
 
         '「帳票用積上(計画)」に書込処理
         Dim SQLzzz As String = "delete from JISY093公"
-        SQLzzz = SQLzzz + " where nendo = '" & gﾈﾝﾄﾞ & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " and hcd = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & ";"
+        SQLzzz = SQLzzz + " where nendo = '" & gﾈﾝﾄﾞ & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " and hcd = " & 999 & ";"
 
         Dim SQL1 As String
         ' The sum list leaves out the balance and subtotal columns (J0013, J0033, J0061, J0121,

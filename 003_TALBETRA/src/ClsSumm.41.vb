@@ -121,9 +121,9 @@ Partial Public Class ClsSumm
         '---分冊追加---------------------------------------------------------------
         SqlIns = "delete from JISY0834公"
         ' The delete runs before the select and insert, so rerunning the summary replaces the
-        ' earlier total instead of adding a second one. Year, TCD and HCD are taken from the same
-        ' globals that build gchkkey.
-        SqlIns = SqlIns & " where nendo = '" & gﾈﾝﾄﾞ & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " and hcd = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & ";"
+        ' earlier total instead of adding a second one. Year and TCD are taken from the same
+        ' globals that build gchkkey; HCD is the 999 the insert writes.
+        SqlIns = SqlIns & " where nendo = '" & gﾈﾝﾄﾞ & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " and hcd = " & 999 & ";"
         '--------------------------------------------------------------------------
 
         SumQ = "select "

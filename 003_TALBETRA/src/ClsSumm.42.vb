@@ -44,7 +44,7 @@ Partial Public Class ClsSumm
         '全体版用削除
         strSQL = "delete from JISY10公"
         ' Clears the row this run rebuilds so the insert below does not duplicate it.
-        strSQL &= " where nendo = '" & gﾈﾝﾄﾞ & "'" & " and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString() & " and hcd = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & " and div = " & gdiv & ";"
+        strSQL &= " where nendo = '" & gﾈﾝﾄﾞ & "'" & " and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString() & " and hcd = " & 999 & " and div = " & gdiv & ";"
 
         '前処理 
         'JISY10()に初期設定レコードを作成する 

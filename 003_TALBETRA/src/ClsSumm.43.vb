@@ -17,7 +17,7 @@ Partial Public Class ClsSumm
         s = "delete from JISY10公"
         ' The date is joined in the current culture's default format, so the database has to
         ' accept that text as NENDO. The same applies to every NENDO condition below.
-        s = s & " where nendo = '" & gﾈﾝﾄﾞ & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " and hcd = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & " and div = " & gdiv & ";"
+        s = s & " where nendo = '" & gﾈﾝﾄﾞ & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " and hcd = " & 999 & " and div = " & gdiv & ";"
         t = "select "
         t += " NENDO as tb1_NENDO "
         t += ",TCD   as tb1_TCD "
@@ -132,8 +132,7 @@ Partial Public Class ClsSumm
                 '　TCD
                 x += "," & rcd("tb1_TCD")
                 ' 999 marks the total row in place of a single body's HCD. The delete above
-                ' matches gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, so a rerun replaces this row only when that value is 999
-                ' and gdiv matches.
+                ' matches 999 and gdiv, so a rerun replaces this row.
                 x += "," & 999
                 '　DIV
                 x += "," & gdiv
@@ -219,7 +218,7 @@ Partial Public Class ClsSumm
         Dim x As String
         '削除関連
         s = "delete from JISY10公"
-        s = s & " where nendo = '" & gﾈﾝﾄﾞ & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " and hcd = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & " and div = " & gdiv & ";"
+        s = s & " where nendo = '" & gﾈﾝﾄﾞ & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " and hcd = " & 999 & " and div = " & gdiv & ";"
         t = "select "
         t += " NENDO as tb1_NENDO "
         t += ",TCD   as tb1_TCD "

@@ -16,9 +16,9 @@ Partial Public Class ClsSumm
         Dim wsql As String
         Dim wsql_i As String
         wsql = "delete from JISY10公"
-        ' The delete matches hcd = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, but the insert writes HCD 999. A rerun
-        ' replaces the earlier summary only when gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ is 999.
-        wsql = wsql & " where nendo = '" & gﾈﾝﾄﾞ & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " and hcd = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & " and div = " & gdiv & ";"
+        ' The delete matches hcd 999, the HCD the insert writes, so a rerun replaces the earlier
+        ' summary.
+        wsql = wsql & " where nendo = '" & gﾈﾝﾄﾞ & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " and hcd = " & 999 & " and div = " & gdiv & ";"
         Dim wsql2 As String
         wsql2 = "select "
         wsql2 &= " NENDO as tb1_NENDO "
@@ -199,8 +199,8 @@ Partial Public Class ClsSumm
         Dim wsql_i As String
         wsql = "delete from JISY10A公"
         ' Unlike JISY10公, this delete does not filter on div. All divisions for the prefecture
-        ' and insurer are removed.
-        wsql &= " where nendo = '" & gﾈﾝﾄﾞ & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " and hcd = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & ";"
+        ' and HCD 999 are removed.
+        wsql &= " where nendo = '" & gﾈﾝﾄﾞ & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " and hcd = " & 999 & ";"
         Dim wsql2 As String
         wsql2 = "select "
         wsql2 &= " NENDO as tb1_NENDO "

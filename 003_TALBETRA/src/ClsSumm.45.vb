@@ -10,7 +10,7 @@ Partial Public Class ClsSumm
 
         '１）入力項目の初期化
         Dim SqlDel As String = "delete from JISY10B公"
-        SqlDel = SqlDel & " where nendo = '" & gﾈﾝﾄﾞ & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " and hcd = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & ";"
+        SqlDel = SqlDel & " where nendo = '" & gﾈﾝﾄﾞ & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " and hcd = " & 999 & ";"
 
         '２）データの更新
         '表作成時は 配下の市町村計を足し上げるのではなく調査票市町村別調査票JISY10Bから表要素を算出する

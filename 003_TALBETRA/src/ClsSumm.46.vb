@@ -18,7 +18,7 @@ Partial Public Class ClsSumm
         ' The old row is deleted first so a rerun replaces it rather than adding a second one. If
         ' the insert below fails, the deleted row is not restored here.
         sql = "delete from JISY11公"
-        sql = sql & " where nendo = '" & gﾈﾝﾄﾞ & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " and hcd = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & ";"
+        sql = sql & " where nendo = '" & gﾈﾝﾄﾞ & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " and hcd = " & 999 & ";"
 
         Try
             db.ExecuteSql(sql)

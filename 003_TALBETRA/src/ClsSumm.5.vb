@@ -30,7 +30,7 @@ Partial Public Class ClsSumm
         ' bare numbers. This delete runs before the select, inside the same Try.
         sqld = sqld & " where nendo = '" & gﾈﾝﾄﾞ & "'" &
              " and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString() &
-             " and hcd = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & ";"
+             " and hcd = " & 999 & ";"
         '
         'ＳＱＬ文作成
         '

@@ -28,7 +28,7 @@ Partial Public Class ClsSumm
         ' This removes the existing aggregate for this year, region and body before it is rebuilt,
         ' so the insert does not add a second row. Rows of every DIV for that key are removed, not
         ' only gdiv.
-        sql2 &= " where nendo = '" & gﾈﾝﾄﾞ & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " and hcd = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & ";"
+        sql2 &= " where nendo = '" & gﾈﾝﾄﾞ & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " and hcd = " & 999 & ";"
 
         ' Only stored input columns are summed. Derived columns such as J0013 and the 2nd-total
         ' columns are recomputed from these sums rather than summed. Each alias here must match a

@@ -20,8 +20,8 @@ Partial Public Class ClsSumm
         '公集計表の部分を削除 ロールバック対策
         Dim strSQLDel As String = "delete from JISY083公"
         ' NENDO is compared as quoted text, while tcd and hcd are written unquoted as numbers. The
-        ' hcd here comes from gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, not from the 999 written by the insert.
-        strSQLDel = strSQLDel & " where nendo = '" & gﾈﾝﾄﾞ & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " and hcd = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & ";"
+        ' hcd here is the 999 written by the insert.
+        strSQLDel = strSQLDel & " where nendo = '" & gﾈﾝﾄﾞ & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " and hcd = " & 999 & ";"
 
         Dim strSQL1 As String
         Dim strSQL As String

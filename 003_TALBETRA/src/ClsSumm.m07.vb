@@ -24,13 +24,13 @@ Partial Public Class ClsSumm
         Dim SQL_sel As String
 
         ' The delete matches on nendo, tcd and hcd but not on div, so every division's row for
-        ' that key goes. The insert always writes hcd 999, so a rerun replaces its own earlier row
-        ' only when gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ is 999.
+        ' that key goes. The insert always writes hcd 999, the hcd matched here, so a rerun
+        ' replaces its own earlier row.
         SQL_del = "delete from JISY082公"
         SQL_del = SQL_del &
             " where nendo = '" & gﾈﾝﾄﾞ & "'" &
             " and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString &
-            " and hcd = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & ";"
+            " and hcd = " & 999 & ";"
 
         ' Only reported figures are summed here. The remainder columns (J0013, J0033, and so on)
         ' and the estimate totals are not read. They are recomputed from these sums before the
