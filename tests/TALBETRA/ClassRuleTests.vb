@@ -206,4 +206,56 @@ Public Class ClassRuleTests
         Assert.Equal("職員拠出金の確認", TestDb.Value("SELECT ﾁｪｯｸ内容 FROM HJERR WHERE TCD = 36 AND HCD = 102 AND ERRCD = 'EJ09102'"))
     End Sub
 
+    ''' <summary>ClsSumm.J07031公集1（JSUMM 県計）：合計が NULL の列があって読めないとき、前の県計（HCD 999）は消さずに残す。県 65</summary>
+    <Fact>
+    Public Sub 県計_読めない合計では前の県計を残す()
+        For Each t As String In {"JISY0813", "JISY0813公", "報告マスタ"}
+            TestDb.Exec("DELETE FROM " & t & " WHERE TCD = 65")
+        Next
+        TestDb.Exec("INSERT INTO 報告マスタ (TCD, HCD, J_ADD) VALUES (65, 151, 1)")
+        TestDb.Exec("INSERT INTO JISY0813 (NENDO, TCD, HCD, DIV, J0011) VALUES ('2024/04/01', 65, 151, 0, 11)")
+        Dim sm As New TALBETRA.ClsSumm
+        sm.Open()
+        Try
+            sm.gﾈﾝﾄﾞ = 年度
+            sm.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = 65
+            sm.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = 999
+            sm.gdiv = 0
+            sm.J07031公集1()
+            TestDb.Exec("UPDATE JISY0813 SET J0012 = NULL WHERE TCD = 65")
+            Assert.ThrowsAny(Of Exception)(Sub() sm.J07031公集1())
+        Finally
+            sm.Close()
+        End Try
+        Assert.Equal(11D, CDec(TestDb.Value("SELECT J0011 FROM JISY0813公 WHERE TCD = 65 AND HCD = 999")))
+    End Sub
+
+    ''' <summary>ClsSumm.JB401集（JSUMM 別表４ 第１区分）：様式１（JISY01）の金額が NULL の団体は 0 として入り、続く JB4集2・JB4集3 まで通る。県 65</summary>
+    <Fact>
+    Public Sub 別表４_NULLの金額は0で足す()
+        For Each t As String In {"JISY01", "JB04001", "JB04002", "報告マスタ", "都道府県ﾏｽﾀ"}
+            TestDb.Exec("DELETE FROM " & t & " WHERE TCD = 65")
+        Next
+        TestDb.Exec("INSERT INTO 都道府県ﾏｽﾀ (TCD, TNM) VALUES (65, 'テスト県')")
+        TestDb.Exec("INSERT INTO 報告マスタ (TCD, HCD, J_ADD) VALUES (65, 151, 1), (65, 152, 1)")
+        TestDb.Exec("INSERT INTO JISY01 (NENDO, TCD, HCD, DIV, J0061, J0062) VALUES ('2024/04/01', 65, 151, 0, NULL, 3), ('2024/04/01', 65, 152, 0, 4, 5)")
+        Dim sm As New TALBETRA.ClsSumm
+        sm.Open()
+        Try
+            sm.gﾈﾝﾄﾞ = 年度
+            sm.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = 65
+            sm.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = 0
+            sm.gdiv = 1
+            sm.JB4集0()
+            sm.JB401集()
+            sm.JB4集2(1)
+            sm.JB4集3(1)
+        Finally
+            sm.Close()
+            TestDb.Exec("DELETE FROM 都道府県ﾏｽﾀ WHERE TCD = 65")
+        End Try
+        Assert.Equal(4D, CDec(TestDb.Value("SELECT JB001201 FROM JB04002 WHERE TCD = 65")))
+        Assert.Equal(8D, CDec(TestDb.Value("SELECT JB001501 FROM JB04002 WHERE TCD = 65")))
+    End Sub
+
 End Class
