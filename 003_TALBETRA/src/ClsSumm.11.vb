@@ -32,8 +32,8 @@ Partial Public Class ClsSumm
         ''***** 中間更新 ******
         w_sqlsyu = "delete from JISY0812公"
         ' The delete covers every row for the year, the prefecture and HCD 999, the row the
-        ' insert below writes. It runs as a statement of its own before the select and the insert. If
-        ' anything after it throws, the deleted rows are already gone and are not restored here.
+        ' insert below writes. It runs as a statement of its own after the sums have been read, just
+        ' before the insert, so a failure while reading them leaves the rows in place.
         w_sqlsyu = w_sqlsyu & _
                         " where nendo = '" & gﾈﾝﾄﾞ & _
                         "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & _
@@ -160,16 +160,13 @@ Partial Public Class ClsSumm
         Try
 
 
-            '中間更新
-            db.ExecuteSql(w_sqlsyu)
 
             ' The reader stays open until the insert text is built, because tb1_NENDO and tb1_TCD
             ' are read again for the values list. It must not be closed right after the Read.
             rs = CType(db.ExecuteSql2(w_sql), OdbcDataReader)
 
-            ' With no qualifying insurer nothing is inserted. The rows removed by the delete stay
-            ' removed, and the function still returns True, so the table then holds no total row
-            ' for this key.
+            ' With no qualifying insurer nothing is inserted. The delete still runs, and the
+            ' function still returns True, so the table then holds no total row for this key.
             If rs.HasRows = True Then
                 rs.Read()
                 ' This rate is not summed. It is a single value looked up for the year with 区分コード
@@ -585,9 +582,12 @@ Partial Public Class ClsSumm
                 w_sql = w_sql & ",'" & Now & "'"
                 w_sql = w_sql & ");"
                 '中間更新
+                db.ExecuteSql(w_sqlsyu)
                 db.ExecuteSql(w_sql)
 
 
+            Else
+                db.ExecuteSql(w_sqlsyu)
             End If
 
             ' This line is reached when the statements ran without an exception, whether or not a

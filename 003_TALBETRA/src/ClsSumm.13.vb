@@ -147,9 +147,9 @@ Partial Public Class ClsSumm
                              " group by nendo, tcd;"
 
         Try
-            ' The delete runs before the select. When no insurer qualifies, the earlier summary is
-            ' removed, nothing replaces it, and the function still returns True.
-            db.ExecuteSql(deleteSQL)
+            ' The delete runs after the sums have been read, just before the insert. When no insurer
+            ' qualifies, the earlier summary is still removed, nothing replaces it, and the function
+            ' still returns True.
             dtb = db.ExecuteSql2(selectSQL)
 
             ' NENDO and TCD are both fixed in the WHERE clause, so the GROUP BY returns at most
@@ -163,8 +163,8 @@ Partial Public Class ClsSumm
                 Dim patten As Decimal = cm.Round(Refer2("基礎率", "率", "年度 = '" & gﾈﾝﾄﾞ & "' And 区分コード = 09", ""), 8, 0)
 
                 ' sum() yields NULL when every qualifying insurer has NULL in that column. CType
-                ' of DBNull to Decimal then throws InvalidCastException, the Catch rewraps it, and
-                ' no row is inserted even though the delete has already run.
+                ' of DBNull to Decimal then throws InvalidCastException, the Catch rewraps it, no row
+                ' is inserted and the earlier summary is kept, since the delete has not run yet.
                 Dim s1_J0011 As Decimal = CType(dtb.Item("tb1_J0011"), Decimal)
                 Dim s1_J0012 As Decimal = CType(dtb.Item("tb1_J0012"), Decimal)
                 Dim s1_J0015 As Decimal = CType(dtb.Item("tb1_J0015"), Decimal)
@@ -569,8 +569,11 @@ Partial Public Class ClsSumm
                 strSQL &= ",'" & Now() & "'"
                 strSQL &= ");"
 
+                db.ExecuteSql(deleteSQL)
                 db.ExecuteSql(strSQL)
 
+            Else
+                db.ExecuteSql(deleteSQL)
             End If
 
             blnRet = True

@@ -6,8 +6,8 @@ Imports System.Math
 
 Partial Public Class ClsSumm
     ''' <summary>
-    ''' Rebuilds the prefecture summary row for one fiscal year. It deletes the existing row, sums
-    ''' the included insurer rows, and inserts one new row with HCD 999. It never returns False: it
+    ''' Rebuilds the prefecture summary row for one fiscal year. It sums the included insurer rows,
+    ''' deletes the existing row, and inserts one new row with HCD 999. It never returns False: it
     ''' returns True on success, including when nothing was inserted, and any failure is rethrown.
     ''' </summary>
     Public Function J07023公集1() As Boolean
@@ -142,13 +142,12 @@ Partial Public Class ClsSumm
         StrSql = StrSql & ";"
 
         Try
-            ' The delete runs and commits on its own before the select. If anything later fails,
-            ' the prefecture is left with no summary row.
-            db.ExecuteSql(Sqlw)
+            ' The delete runs and commits on its own after the sums have been read, just before the
+            ' insert. If reading them fails, the old summary row stays.
             dw = DirectCast(db.ExecuteSql2(StrSql), OdbcDataReader)
 
 
-            ' No rows means no insurer qualified. Only the delete has taken effect, and the method
+            ' No rows means no insurer qualified. Only the delete takes effect, and the method
             ' still returns True.
             If dw.HasRows Then
 
@@ -673,8 +672,11 @@ Partial Public Class ClsSumm
                 StrSql = StrSql + ",'" & Now & "'"
                 StrSql = StrSql & ");"
 
+                db.ExecuteSql(Sqlw)
                 db.ExecuteSql(StrSql)
 
+            Else
+                db.ExecuteSql(Sqlw)
             End If
 
             ' This is reached both after an insert and when no insurer qualified.

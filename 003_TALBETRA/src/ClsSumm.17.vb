@@ -146,9 +146,8 @@ Partial Public Class ClsSumm
 
         Try
 
-            ' The delete runs before the select and outside the HasRows check. When no insurer
+            ' The delete runs after the sums have been read, just before the insert. When no insurer
             ' qualifies, the rows for this key are still removed and nothing replaces them.
-            Call db.ExecuteSql(wDelSql)
             ' The where clause fixes both NENDO and TCD, so grouping by them yields at most one
             ' row. That is why a single Read is enough.
             dbReader = DirectCast(db.ExecuteSql2(Selsql), OdbcDataReader)
@@ -600,8 +599,11 @@ Partial Public Class ClsSumm
                 InSertSql &= ",'" & Now & "'"   '作成日時
                 InSertSql &= ");"
 
+                Call db.ExecuteSql(wDelSql)
                 Call db.ExecuteSql(InSertSql)
 
+            Else
+                Call db.ExecuteSql(wDelSql)
             End If
             ' True is also returned when no rows matched and nothing was inserted. Failures never
             ' return False; they leave through the Catch instead.

@@ -19,8 +19,8 @@ Partial Public Class ClsSumm
         gchkkey = gﾈﾝﾄﾞ.ToString("yyyy") & "000000" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString("d2") & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("d3") & gdiv.ToString("d2")
         '対象データ削除
         Dim delsql As String = "delete from JISY0822公"
-        ' The delete runs before the aggregate. When no facility qualifies, the old row is removed
-        ' and nothing is written back.
+        ' The delete runs after the aggregate has been read. When no facility qualifies, the old
+        ' row is still removed and nothing is written back.
         delsql &= " where nendo = '" & gﾈﾝﾄﾞ & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString() & " and hcd = " & 999 & ";"
 
         Dim sql As String
@@ -136,7 +136,6 @@ Partial Public Class ClsSumm
                   " (select J_ADD from 報告マスタ where  TCD = tb1.TCD  and  HCD = tb1.HCD)  = 1 group by nendo, tcd;"
 
         Try
-            db.ExecuteSql(delsql)
 
             myReader = db.ExecuteSql2(sql)
 
@@ -149,7 +148,7 @@ Partial Public Class ClsSumm
                 ' rounded with the same cm.Round arguments as the ratio written at the end.
                 Dim J0001 As Decimal = cm.Round(Refer2("基礎率", "率", "年度 = '" & gﾈﾝﾄﾞ & "' And 区分コード = " & "09", ""), 8, 0)
                 ' SUM gives NULL when every value in a column is NULL, and CDec cannot convert
-                ' DBNull, so such a column throws here. By then the delete has already run.
+                ' DBNull, so such a column throws here, before the delete has run.
                 Dim J0011 As Decimal = CDec(myReader("tb1_J0011"))
                 Dim J0012 As Decimal = CDec(myReader("tb1_J0012"))
                 Dim J0015 As Decimal = CDec(myReader("tb1_J0015"))
@@ -543,15 +542,18 @@ Partial Public Class ClsSumm
                 ' CStr(Now) is culture-formatted too, so the database must accept that date text.
                 sql &= ",'" & CStr(Now) & "'"          '更新日
                 sql &= ");"
+                db.ExecuteSql(delsql)
                 db.ExecuteSql(sql)
 
+            Else
+                db.ExecuteSql(delsql)
             End If
             blnRtn = True
 
         Catch ex As Exception
             Throw New Exception("J07025公集1 " & ex.Message, ex)
         Finally
-            ' Runs on success and on error. myReader is still Nothing if the delete threw, so the
+            ' Runs on success and on error. myReader is still Nothing if the select threw, so the
             ' check is needed.
             If myReader IsNot Nothing Then
                 myReader.Dispose()

@@ -103,13 +103,12 @@ Partial Public Class ClsSumm
         ' at most one row.
         sql += "  where tb1.NENDO =  '" & gﾈﾝﾄﾞ & "'  " & " and  tb1.TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString() & " " & " and  tb1.HCD between 001 and 299 " & " and  tb1.DIV = 01 " & " and   (select J_ADD from 報告マスタ where  TCD = tb1.TCD  and  HCD = tb1.HCD)  = 1 group by nendo, tcd;"
         Try
-            '削除
-            db.ExecuteSql(sqlX5)
             '選択
             dr = db.ExecuteSql2(sql)
 
             ' With no contributing insurers, no row comes back. Nothing is inserted, the old total
-            ' stays deleted, and the method still returns True.
+            ' is still deleted, and the method still returns True. Otherwise the old total is
+            ' deleted only after the sums have been read, just before the insert.
             If dr.HasRows Then
                 dr.Read()
 
@@ -419,9 +418,13 @@ Partial Public Class ClsSumm
                 ' Now is written in the current culture's default format.
                 sqlAdd += ",'" & Now & "'"
                 sqlAdd += ");"
+                '削除
+                db.ExecuteSql(sqlX5)
                 '追加
                 db.ExecuteSql(sqlAdd)
 
+            Else
+                db.ExecuteSql(sqlX5)
             End If
             ' Reached after an insert, and also when nothing matched.
             rtn = True

@@ -1,8 +1,8 @@
 Partial Public Class ClsSumm
     ''' <summary>
-    ''' Rebuilds one summary row in JISY0832公 for the current fiscal year and prefecture. It deletes
-    ''' the existing row, sums the detail columns of JISY0832 over every included insurer, derives
-    ''' balances, subtotals, grand totals and a ratio, and inserts the result. It depends on the
+    ''' Rebuilds one summary row in JISY0832公 for the current fiscal year and prefecture. It sums
+    ''' the detail columns of JISY0832 over every included insurer, derives balances, subtotals,
+    ''' grand totals and a ratio, deletes the existing row and inserts the result. It depends on the
     ''' shared fields gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ and gdiv being set by the caller.
     ''' </summary>
     Public Function J07026公集1() As Boolean
@@ -146,10 +146,8 @@ Partial Public Class ClsSumm
                             "  and  HCD = tb1.HCD)  = 1 group by nendo, tcd;"
 
         Try
-            ' The delete runs on its own before the select and the insert. If a later step throws,
-            ' this method does not restore the deleted row, and the summary stays absent until the
-            ' next successful run.
-            db.ExecuteSql(DelSqlstr)
+            ' The delete runs on its own after the sums have been read, just before the insert, so
+            ' a failure while reading them leaves the old summary in place.
 
             DR = db.ExecuteSql2(SqlStr1)
 
@@ -809,7 +807,10 @@ Partial Public Class ClsSumm
 
                 ' The insert runs only when the select returned a row, so at most one summary row
                 ' is written per call.
+                db.ExecuteSql(DelSqlstr)
                 db.ExecuteSql(InsSqlstr)
+            Else
+                db.ExecuteSql(DelSqlstr)
             End If
 
             ' This is reached both after an insert and when no detail rows qualified.
@@ -822,7 +823,7 @@ Partial Public Class ClsSumm
             Throw New Exception("J07026公集1 " & ex.Message, ex)
         Finally
             ' The reader is disposed whether the method succeeds or fails. It is still Nothing if
-            ' the delete throws, which this check covers.
+            ' the select throws, which this check covers.
             If DR IsNot Nothing Then
                 DR.Dispose()
             End If

@@ -25,9 +25,9 @@ Partial Public Class ClsSumm
 
         '======================================================================
         sqldel = "delete from JISY08A公"
-        ' The old row is removed before anything is read, so a rerun never leaves two rows. If the
-        ' select finds nothing, or a later step throws, the row stays deleted; nothing in this
-        ' method restores it.
+        ' The old row is removed after the sums have been read, just before the insert, so a rerun
+        ' never leaves two rows. If the select finds nothing, the row is still deleted; if reading
+        ' the sums throws, it stays.
         sqldel += " where nendo = '" & gﾈﾝﾄﾞ & "'" _
                   & " and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString _
                   & " and hcd = " & 999 & ";"
@@ -264,8 +264,6 @@ Partial Public Class ClsSumm
         '----------------------------------------------------------------------
         Try
             '----------------------------------------------------------------------
-            db.ExecuteSql(sqldel)
-            ' The delete has already run by the time this select executes.
             rd = db.ExecuteSql2(sqlsel)
             '----------------------------------------------------------------------
             If rd.HasRows Then
@@ -693,8 +691,11 @@ Partial Public Class ClsSumm
 
                 sqlins += ");"
 
+                db.ExecuteSql(sqldel)
                 db.ExecuteSql(sqlins)
 
+            Else
+                db.ExecuteSql(sqldel)
             End If
             '===================================================================================
             RtnFlg = True

@@ -21,9 +21,9 @@ Partial Public Class ClsSumm
 
         '集計結果用テーブル　消込 公集計は都道府県、本所(当該年度の)で削除する
         sCmd2 = "delete from JISY0932公"
-        ' The old summary row is deleted before the totals are read. If no branch office
-        ' qualifies, the insert below is skipped, the old row stays deleted and no new row
-        ' replaces it. Nothing in this method undoes the delete if a later step throws.
+        ' The old summary row is deleted after the totals are read, just before the insert. If no
+        ' branch office qualifies, the insert below is skipped, the old row is still deleted and
+        ' no new row replaces it. If reading the totals throws, the old row stays.
         sCmd2 = sCmd2 & " where nendo = '" & (gﾈﾝﾄﾞ) & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " and hcd = " & 999 & ";"
 
         '集計対象 都道府県
@@ -146,7 +146,6 @@ Partial Public Class ClsSumm
         sSql2 = sSql2 & " group by nendo, tcd;"
 
         Try
-            db.ExecuteSql(sCmd2)
             ds2 = db.ExecuteSql2(sSql2)
 
             If ds2.HasRows Then
@@ -642,7 +641,10 @@ Partial Public Class ClsSumm
                 sSql2 = sSql2 & ",'" & Now & "'"
                 sSql2 = sSql2 & ");"
 
+                db.ExecuteSql(sCmd2)
                 db.ExecuteSql(sSql2)
+            Else
+                db.ExecuteSql(sCmd2)
             End If
             ' The method returns True both when a row was inserted and when there was nothing to
             ' total. It never returns False, because every failure is raised as an exception

@@ -153,12 +153,11 @@ Partial Public Class ClsSumm
 
         Try
 
-            ' The delete runs before anything is read. If the select or insert then throws, this
-            ' method does not restore the deleted row.
-            db.ExecuteSql(sqlstr)
+            ' The delete runs after the sums have been read, just before the insert, so a failure
+            ' while reading them leaves the old row.
             dr = db.ExecuteSql2(strsql)
 
-            ' When no insurer qualifies, nothing is inserted. The old row stays deleted and the
+            ' When no insurer qualifies, nothing is inserted. The old row is still deleted and the
             ' method still reports success.
             If dr.HasRows Then
                 dr.Read()
@@ -590,8 +589,11 @@ Partial Public Class ClsSumm
 
                 ' The insert runs while the reader is still open, so the connection behind db must
                 ' allow that.
+                db.ExecuteSql(sqlstr)
                 db.ExecuteSql(strsql)
 
+            Else
+                db.ExecuteSql(sqlstr)
             End If
             flg = True
 

@@ -94,9 +94,9 @@ Partial Public Class ClsSumm
         Try
 
 
-            ' The delete runs before the select. When no insurer qualifies (HasRows is False), the
-            ' table is left without a row for this key, and the function still returns True.
-            db.ExecuteSql(strSQL_Del)
+            ' The delete runs after the sums have been read, just before the insert. When no
+            ' insurer qualifies (HasRows is False), it still runs, the table is left without a row
+            ' for this key, and the function still returns True.
 
             dr = db.ExecuteSql2(strSQL_Select)
             If dr.HasRows Then
@@ -399,7 +399,10 @@ Partial Public Class ClsSumm
                 strSQL_Insert += ");"
 
 
+                db.ExecuteSql(strSQL_Del)
                 db.ExecuteSql(strSQL_Insert)
+            Else
+                db.ExecuteSql(strSQL_Del)
             End If
             RetBool = True
         Catch ex As Exception

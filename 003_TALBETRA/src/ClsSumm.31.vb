@@ -131,10 +131,9 @@ Partial Public Class ClsSumm
         ' qualifies.
         sql = sql & "  where tb1.NENDO =  '" & gﾈﾝﾄﾞ & "'   and  tb1.TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "  and  tb1.HCD between 001 and 299  and   (select J_ADD from 報告マスタ where  TCD = tb1.TCD  and  HCD = tb1.HCD)  = 1 group by nendo, tcd;"
         Try
-            ' The delete runs before the select and whatever its outcome, so when no insurer
-            ' qualifies the old summary row is removed and nothing replaces it. The select reads
-            ' JISY0823, not JISY0823公, so the delete cannot change the sums.
-            db.ExecuteSql(sqlstring)
+            ' The delete runs after the sums have been read, just before the insert, and also when
+            ' no insurer qualifies: the old summary row is then removed and nothing replaces it.
+            ' The select reads JISY0823, not JISY0823公, so the delete cannot change the sums.
             dr = db.ExecuteSql2(sql)
             If dr.HasRows Then
                 dr.Read()
@@ -535,8 +534,11 @@ Partial Public Class ClsSumm
                 ' a string literal.
                 sql = sql & ",'" & Now & "'"
                 sql = sql & ");"
+                db.ExecuteSql(sqlstring)
                 db.ExecuteSql(sql)
 
+            Else
+                db.ExecuteSql(sqlstring)
             End If
             ' True is returned also when no insurer qualified and nothing was inserted. Every
             ' failure leaves through the Catch, so this method never returns False.

@@ -149,8 +149,6 @@ Partial Public Class ClsSumm
         '--------------------------------------------------------------------------------------------------
 
         Try
-            '削除
-            db.ExecuteSql(strUpsSql)
 
             'レコードチェック
             sdr = db.ExecuteSql2(strSql)
@@ -666,10 +664,14 @@ Partial Public Class ClsSumm
                 strInsSQL += "," & 0
                 strInsSQL += ",'" & Now() & "'"
                 strInsSQL += ");"
-                ' The delete ran earlier and unconditionally, as a separate call. If no insurer
-                ' qualifies, the year's summary row is removed and nothing is written in its
-                ' place.
+                ' The delete runs here, after the sums have been read, as a separate call. If no
+                ' insurer qualifies, the year's summary row is still removed and nothing is written
+                ' in its place.
+                '削除
+                db.ExecuteSql(strUpsSql)
                 db.ExecuteSql(strInsSQL)
+            Else
+                db.ExecuteSql(strUpsSql)
             End If
             ' This is reached both when the summary row was written and when no qualifying insurer
             ' was found.

@@ -142,10 +142,9 @@ Partial Public Class ClsSumm
                     " = 1 " & _
                     "group by nendo, tcd;"
         Try
-            ' The delete runs before the select. When no row qualifies, nothing is inserted after
-            ' it and the function still returns True. It removes rows with hcd 999, the HCD the
-            ' insert writes.
-            db.ExecuteSql(sqldel)
+            ' The delete runs after the sums have been read, just before the insert. When no row
+            ' qualifies, it still runs, nothing is inserted and the function still returns True.
+            ' It removes rows with hcd 999, the HCD the insert writes.
 
             myDR = db.ExecuteSql2(sql)
 
@@ -572,7 +571,10 @@ Partial Public Class ClsSumm
                 sqlins = sqlins & "," & 0
                 sqlins = sqlins & ",'" & Now() & "'"
                 sqlins = sqlins & ");"
+                db.ExecuteSql(sqldel)
                 db.ExecuteSql(sqlins)
+            Else
+                db.ExecuteSql(sqldel)
             End If
 
             rtn = True

@@ -8,8 +8,8 @@ Partial Public Class ClsSumm
     ''' a ratio. It returns True or throws, and never returns False.
     ''' </summary>
     Public Function J07043公集1() As Boolean
-        ' Declared outside the Try so the Finally block can dispose it even when the delete or the
-        ' select throws first.
+        ' Declared outside the Try so the Finally block can dispose it even when the select throws
+        ' first.
         Dim OdbcReader As OdbcDataReader = Nothing
 
         ' Set to True only after every step has run. Any failure is rethrown from the Catch, so
@@ -154,9 +154,9 @@ Partial Public Class ClsSumm
                        "group by nendo, tcd;"
 
         Try
-            ' The delete runs before the select. When no insurer qualifies, the old total is
-            ' removed, nothing replaces it, and the method still returns True.
-            db.ExecuteSql(SQLzzz)                          'デリートSQL文実行
+            ' The delete runs after the sums have been read, just before the insert. When no insurer
+            ' qualifies, the old total is still removed, nothing replaces it, and the method still
+            ' returns True.
 
             OdbcReader = db.ExecuteSql2(SQL1)              'SELECT SQL文実行
 
@@ -725,9 +725,12 @@ Partial Public Class ClsSumm
                 SQL1 += ",'" & Now & "'"
                 SQL1 += ");"
 
-                ' The insert runs only inside the HasRows branch. With no qualifying insurer, the
-                ' delete has already taken effect.
+                ' The insert runs only inside the HasRows branch. With no qualifying insurer, only
+                ' the delete takes effect.
+                db.ExecuteSql(SQLzzz)                          'デリートSQL文実行
                 db.ExecuteSql(SQL1)
+            Else
+                db.ExecuteSql(SQLzzz)
             End If
 
             flg = True

@@ -137,10 +137,9 @@ Partial Public Class ClsSumm
             & ";"
 
         Try
-            ' The delete runs first and shares no transaction with the insert. If no office
-            ' qualifies, or a later step throws, the old summary stays deleted and no new row is
-            ' written.
-            db.ExecuteSql(lskey)
+            ' The delete runs after the sums have been read, just before the insert, and shares no
+            ' transaction with it. If no office qualifies, the old summary is still deleted and no
+            ' new row is written; if reading the sums throws, it stays.
             myReader = db.ExecuteSql2(strTbl1)
 
             ' No rows means no flagged office in 001 to 299 had data for this year and region. The
@@ -154,8 +153,8 @@ Partial Public Class ClsSumm
                 '基礎率取得
                 Dim wKisoritu As Decimal = cm.Round(Refer2("基礎率", "率", "年度 = '" + gﾈﾝﾄﾞ + "' And 区分コード = 09", ""), 8, 0)
                 ' If a column is null in every included office, its sum comes back as DBNull.
-                ' Converting that to Decimal throws, and the method ends through the catch after
-                ' the delete has already run.
+                ' Converting that to Decimal throws, and the method ends through the catch before
+                ' the delete has run.
                 Dim J0011 As Decimal = myReader("tb1_J0011")
                 Dim J0012 As Decimal = myReader("tb1_J0012")
                 Dim J0015 As Decimal = myReader("tb1_J0015")
@@ -575,8 +574,11 @@ Partial Public Class ClsSumm
                 strIns1 += ",'" & Now & "'"                     'CDATE
                 strIns1 += ");"
 
+                db.ExecuteSql(lskey)
                 db.ExecuteSql(strIns1)
 
+            Else
+                db.ExecuteSql(lskey)
             End If
             rtn = True
             Exit Try

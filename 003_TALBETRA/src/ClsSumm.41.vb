@@ -10,7 +10,7 @@ Partial Public Class ClsSumm
 
     Function J07046公集1() As Boolean
         ' The reader is declared outside Try so the Finally block can dispose it on both the
-        ' success and the error path. It stays Nothing if the delete fails first.
+        ' success and the error path. It stays Nothing if the select fails first.
         Dim DtRd As OdbcDataReader = Nothing
         Dim SumQ As String
         Dim SqlIns As String
@@ -120,9 +120,9 @@ Partial Public Class ClsSumm
         '削除SQL
         '---分冊追加---------------------------------------------------------------
         SqlIns = "delete from JISY0834公"
-        ' The delete runs before the select and insert, so rerunning the summary replaces the
-        ' earlier total instead of adding a second one. Year and TCD are taken from the same
-        ' globals that build gchkkey; HCD is the 999 the insert writes.
+        ' The delete runs after the sums have been read, just before the insert, so rerunning the
+        ' summary replaces the earlier total instead of adding a second one. Year and TCD are
+        ' taken from the same globals that build gchkkey; HCD is the 999 the insert writes.
         SqlIns = SqlIns & " where nendo = '" & gﾈﾝﾄﾞ & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " and hcd = " & 999 & ";"
         '--------------------------------------------------------------------------
 
@@ -243,15 +243,10 @@ Partial Public Class ClsSumm
         '------------------------------------------------------------------------------------------------------------------------------------------------------------------------------------------------------------------------
 
         Try
-            '削除処理
-            db.ExecuteSql(SqlIns)
-
-            ' The sum is read only after the delete has run, so the old total cannot be counted in
-            ' it.
             DtRd = db.ExecuteSql2(SumQ)
 
-            ' With no qualifying body, nothing is inserted, but the delete above has already run.
-            ' The old total is gone and the function still returns True.
+            ' With no qualifying body, nothing is inserted, but the delete below still runs. The
+            ' old total is gone and the function still returns True.
             If DtRd.HasRows Then
                 ' A single Read is enough because the grouping yields at most one row.
                 DtRd.Read()
@@ -383,6 +378,8 @@ Partial Public Class ClsSumm
                 Dim J_0190 As Decimal = J_0020 + J_0070 + J_0090 + J_0170
                 Dim J_0191 As Decimal = J_0021 + J_0071 + J_0091 + J_0171
 
+                '削除処理
+                db.ExecuteSql(SqlIns)
                 'STR_INSERT処理
                 SqlIns = "insert into JISY0834公("
                 ' This column list and the values appended from the year onward must stay in the
@@ -672,6 +669,8 @@ Partial Public Class ClsSumm
                 SqlIns = SqlIns & ");"
                 ' The insert executes while the reader is still open, and all its values were
                 ' already copied into locals and the string.
+                db.ExecuteSql(SqlIns)
+            Else
                 db.ExecuteSql(SqlIns)
             End If
 

@@ -71,13 +71,12 @@ Partial Public Class ClsSumm
         strSELECT &= "  where tb1.NENDO =  '" & gﾈﾝﾄﾞ & "'" & "   and  tb1.TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString() & "  and  tb1.HCD between 001 and 299 " & " and  tb1.DIV = 00 " & " and   (select J_ADD from 報告マスタ where  TCD = tb1.TCD " & " and  HCD = tb1.HCD)  = 1" & " group by nendo, tcd;"
         Try
 
-            ' The delete runs only after pJ0081 has been read from the existing row, so the
-            ' previous apportioned amount carries into the new row; reversing the order would lose
-            ' it.
-            db.ExecuteSql(strSQL)
+            ' The delete runs only after pJ0081 has been read from the existing row and the sums
+            ' below have been read, so the previous apportioned amount carries into the new row;
+            ' reversing the order would lose it.
             Reader = db.ExecuteSql2(strSELECT)
 
-            ' With no matching members nothing is inserted, yet the old row is already deleted and
+            ' With no matching members nothing is inserted, yet the old row is still deleted and
             ' the function still returns True.
             If Reader.HasRows() = True Then
                 Reader.Read()
@@ -231,7 +230,10 @@ Partial Public Class ClsSumm
                 ' Timestamp text follows the current culture's date format.
                 strINSERT &= ",'" & Now & "'"
                 strINSERT &= ");"
+                db.ExecuteSql(strSQL)
                 db.ExecuteSql(strINSERT)
+            Else
+                db.ExecuteSql(strSQL)
             End If
 
             J09001公集1 = True

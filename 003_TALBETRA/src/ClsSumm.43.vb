@@ -1,9 +1,9 @@
 Partial Public Class ClsSumm
     '　2015/04/09
     Public Function J09002公集1() As Boolean
-        ' Builds the DIV 01 summary row for one year and TCD. It deletes the previous row first,
-        ' then sums the flagged bodies' JISY10 records and adds figures from earlier summary
-        ' tables. It returns True or throws; it never returns False.
+        ' Builds the DIV 01 summary row for one year and TCD. It sums the flagged bodies' JISY10
+        ' records and adds figures from earlier summary tables, then replaces the previous row.
+        ' It returns True or throws; it never returns False.
         Dim rcd As System.Data.Odbc.OdbcDataReader = Nothing
         Dim Success As Boolean = False
         ' Layout is year, six zeros, TCD as 2 digits, HCD as 3 digits and gdiv as 2 digits. For
@@ -43,9 +43,8 @@ Partial Public Class ClsSumm
         t += " group by nendo, tcd"
         t += ";"
         Try
-            ' The delete runs before the select. If no body qualifies, the old row is still
-            ' removed and no new row is written.
-            db.ExecuteSql(s)
+            ' The delete runs after the sums have been read, just before the insert. If no body
+            ' qualifies, the old row is still removed and no new row is written.
             rcd = db.ExecuteSql2(t)
 
             ' An empty result skips the insert, but the method still reports success.
@@ -172,7 +171,10 @@ Partial Public Class ClsSumm
                 ' Like the decimals above, this is written in current-culture format.
                 x += "," & "'" & Now & "'"
                 x += ");"
+                db.ExecuteSql(s)
                 db.ExecuteSql(x)
+            Else
+                db.ExecuteSql(s)
             End If
             Success = True
 
@@ -208,8 +210,8 @@ Partial Public Class ClsSumm
     End Function
     '　2015/04/09
     Public Function J09003公集1() As Boolean
-        ' Builds the DIV 02 summary row in the same way as J09002公集1: delete, sum the flagged
-        ' bodies, add figures from earlier tables, insert one row with HCD 999.
+        ' Builds the DIV 02 summary row in the same way as J09002公集1: sum the flagged bodies, add
+        ' figures from earlier tables, delete the old row and insert one row with HCD 999.
         Dim rcd As System.Data.Odbc.OdbcDataReader = Nothing
         Dim Success As Boolean = False
         gchkkey = gﾈﾝﾄﾞ.ToString("yyyy") & "000000" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString("d2") & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("d3") & gdiv.ToString("d2")
@@ -247,7 +249,6 @@ Partial Public Class ClsSumm
         t += " group by nendo, tcd"
         t += ";"
         Try
-            db.ExecuteSql(s)
             rcd = db.ExecuteSql2(t)
 
             If rcd.HasRows Then
@@ -373,7 +374,10 @@ Partial Public Class ClsSumm
                 x += "," & 0 'SEL
                 x += "," & "'" & Now & "'"
                 x += ");"
+                db.ExecuteSql(s)
                 db.ExecuteSql(x)
+            Else
+                db.ExecuteSql(s)
             End If
             Success = True
 

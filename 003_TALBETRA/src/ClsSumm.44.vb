@@ -56,9 +56,9 @@ Partial Public Class ClsSumm
 
 
         Try
-            ' The delete runs before the select. If no insurer qualifies, the old summary is
-            ' removed, nothing is inserted, and the method still returns True.
-            db.ExecuteSql(wsql)
+            ' The delete runs after the sums have been read, just before the insert. If no insurer
+            ' qualifies, the old summary is still removed, nothing is inserted, and the method
+            ' still returns True.
             cn = db.ExecuteSql2(wsql2)
             If cn.HasRows = True Then
                 cn.Read()
@@ -147,7 +147,10 @@ Partial Public Class ClsSumm
                 ' format.
                 wsql_i &= ",'" & Now & "'"
                 wsql_i &= ");"
+                db.ExecuteSql(wsql)
                 db.ExecuteSql(wsql_i)
+            Else
+                db.ExecuteSql(wsql)
             End If
             ret = True
         Catch ex As Exception
@@ -246,7 +249,6 @@ Partial Public Class ClsSumm
 
 
         Try
-            db.ExecuteSql(wsql)
             cn = db.ExecuteSql2(wsql2)
             If cn.HasRows = True Then
                 cn.Read()
@@ -362,7 +364,10 @@ Partial Public Class ClsSumm
                 wsql_i &= "," & 0                             'ﾚｺｰﾄﾞの新規・変更・消去 = 0, 1, 2
                 wsql_i &= ",'" & Now & "'"
                 wsql_i &= ");"
+                db.ExecuteSql(wsql)
                 db.ExecuteSql(wsql_i)
+            Else
+                db.ExecuteSql(wsql)
             End If
             ret = True
         Catch ex As Exception

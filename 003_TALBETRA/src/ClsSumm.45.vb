@@ -41,11 +41,10 @@ Partial Public Class ClsSumm
         ' and one Read is enough.
         Sql2 = Sql2 & "group by nendo, tcd;"
 
-        ' The delete runs before the select, so if no municipal rows qualify the old summary row
-        ' is gone and no new one is written, yet the function still returns True.
+        ' The delete runs after the sums have been read, just before the insert. If no municipal
+        ' rows qualify the old summary row is still deleted and no new one is written, yet the
+        ' function still returns True.
         Try
-            '削除
-            db.ExecuteSql(SqlDel)
             'データ取得
             rd = db.ExecuteSql2(Sql2)
 
@@ -193,8 +192,12 @@ Partial Public Class ClsSumm
                 Sql3 = Sql3 & "," & 0
                 Sql3 = Sql3 & ",'" & Now & "'"
                 Sql3 = Sql3 & ");"
+                '削除
+                db.ExecuteSql(SqlDel)
                 db.ExecuteSql(Sql3)
 
+            Else
+                db.ExecuteSql(SqlDel)
             End If
 
             J09006公集1 = True

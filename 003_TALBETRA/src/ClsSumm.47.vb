@@ -87,11 +87,10 @@ Partial Public Class ClsSumm
         ' and HCD.
         swStr &= "  where tb1.NENDO =  '" & gﾈﾝﾄﾞ & "'  " & " and " & " tb1.TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString() & "  " & " and " & " tb1.HCD between 001 and 299 " & " and " & "  (select J_ADD from 報告マスタ where  TCD = tb1.TCD  and  HCD = tb1.HCD) " & " = 1" & " and tb1.NENDO =  '" & gﾈﾝﾄﾞ & "'  " & " and " & " tb1.TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString() & " " & " and " & " tb1.HCD between 001 and 299 " & " and " & "  (select J_ADD from 報告マスタ where  TCD = tb1.TCD  and  HCD = tb1.HCD) " & " = 1" & " group by nendo, tcd;"
 
-        ' The delete runs first and no transaction is opened here, so if the select or insert then
-        ' fails, or the select finds no rows, no summary row is left.
+        ' The delete runs after the sums have been read, just before the insert, and no transaction
+        ' is opened here, so if the insert fails, or the select finds no rows, no summary row is
+        ' left; if reading the sums fails, the old one stays.
         Try
-            '削除
-            db.ExecuteSql(wkstr)
 
             Reader = db.ExecuteSql2(swStr)
 
@@ -405,9 +404,13 @@ Partial Public Class ClsSumm
 
                 swStr = swStr & ");"
 
+                '削除
+                db.ExecuteSql(wkstr)
                 db.ExecuteSql(swStr)
 
 
+            Else
+                db.ExecuteSql(wkstr)
             End If
 
             blnReader = True

@@ -22,8 +22,8 @@ Partial Public Class ClsSumm
 
         '削除
         SQL3 = "delete from JBNB"
-        ' The old summary row (hcd 999) is removed first, so a rerun replaces it rather than
-        ' adding a second one.
+        ' The old summary row (hcd 999) is removed before the insert, so a rerun replaces it rather
+        ' than adding a second one.
         SQL3 += " where nendo = '" & gﾈﾝﾄﾞ & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " and hcd = 999;"
 
         SQL = "select "
@@ -57,13 +57,12 @@ Partial Public Class ClsSumm
              & " and  HCD = tb1.HCD)  = 1 group by nendo, tcd;"
 
         Try
-            db.ExecuteSql(SQL3)
 
             'オープンレコードセット
             rs = db.ExecuteSql2(SQL)
 
-            ' With no included offices, nothing is inserted, the deleted summary row stays gone,
-            ' and the function still returns True.
+            ' With no included offices, nothing is inserted, the summary row is still deleted, and
+            ' the function still returns True.
             If rs.HasRows = True Then
                 rs.Read()
 
@@ -215,8 +214,11 @@ Partial Public Class ClsSumm
                 SQL2 += "," & 0
                 SQL2 += "," & 0
                 SQL2 += ");"
+                db.ExecuteSql(SQL3)
                 db.ExecuteSql(SQL2)
 
+            Else
+                db.ExecuteSql(SQL3)
             End If
 
             RESULT = True

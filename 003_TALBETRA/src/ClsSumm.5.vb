@@ -27,7 +27,7 @@ Partial Public Class ClsSumm
         '
         Dim sqld As String = "delete from JISY081公"
         ' The year is compared as quoted text, while the prefecture and insurer are compared as
-        ' bare numbers. This delete runs before the select, inside the same Try.
+        ' bare numbers. This delete runs after the select has been read, inside the same Try.
         sqld = sqld & " where nendo = '" & gﾈﾝﾄﾞ & "'" &
              " and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString() &
              " and hcd = " & 999 & ";"
@@ -157,13 +157,12 @@ Partial Public Class ClsSumm
         ' row, and a single Read below is enough.
         sqlb = sqlb & " group by nendo, tcd" & ";"
         Try
-            'サマリーテーブルの初期化
-            db.ExecuteSql(sqld)
             'サマリーテーブル　読み込み
             myreader = db.ExecuteSql2(sqlb)
-            ' The old summary is already deleted at this point. When no included insurer has a
-            ' row, the query returns nothing and no new row is written. The function still returns
-            ' True, and the prefecture is left without a summary.
+            ' The old summary is deleted only after the sums have been read, just before the insert.
+            ' When no included insurer has a row, the query returns nothing, the old summary is
+            ' still deleted and no new row is written. The function still returns True, and the
+            ' prefecture is left without a summary.
             If myreader.HasRows() Then
                 Call myreader.Read()
 
@@ -603,7 +602,11 @@ Partial Public Class ClsSumm
                 sql = sql & ",'" & Now & "'"                        'CDATE
                 sql = sql & ");"
 
+                'サマリーテーブルの初期化
+                db.ExecuteSql(sqld)
                 db.ExecuteSql(sql)
+            Else
+                db.ExecuteSql(sqld)
             End If
             ' True is returned whether or not a row was inserted. Every failure leaves through the
             ' rethrow, so False never reaches the caller.

@@ -30,8 +30,8 @@ Partial Public Class ClsSumm
         CHKKEY = gﾈﾝﾄﾞ.ToString("yyyy") & "000000" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString("d2") & "88802"
         'JBB0集2()で出力された事業所レコードが残るので888のデータを削除
         sql = "delete from JBNB"
-        ' The old 888 total is deleted first, so running this again replaces that record instead
-        ' of adding a second one.
+        ' The old 888 total is deleted once the sums have been read, so running this again
+        ' replaces that record instead of adding a second one.
         sql &= " where nendo = '" & gﾈﾝﾄﾞ & "'" _
                 & " and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString _
                 & " and hcd = 888;"
@@ -89,11 +89,10 @@ Partial Public Class ClsSumm
                 & " and   (select J_ADD from 報告マスタ where  TCD = tb1.TCD  and  HCD = tb1.HCD)  = 1" & " group by nendo, tcd;"
 
         Try
-            db.ExecuteSql(sql)
             dr = db.ExecuteSql2(sqlW)
 
-            ' If no office qualifies, no row comes back. The 888 record then stays deleted and the
-            ' call still succeeds.
+            ' If no office qualifies, no row comes back. The 888 record is then still deleted and
+            ' the call still succeeds.
             If dr.HasRows Then
                 ' Both NENDO and TCD are fixed by the where clause, so the group by yields at most
                 ' one row.
@@ -111,6 +110,7 @@ Partial Public Class ClsSumm
                 J0091 = dr("tb1_J0091") : J0092 = dr("tb1_J0092") : J0093 = dr("tb1_J0093") : J0094 = dr("tb1_J0094")
                 J0101 = dr("tb1_J0101") : J0102 = dr("tb1_J0102") : J0103 = dr("tb1_J0103") : J0104 = dr("tb1_J0104")
 
+                db.ExecuteSql(sql)
                 'INSERT
                 sql = "insert into JBNB("
                 sql &= "  NENDO"
@@ -236,6 +236,8 @@ Partial Public Class ClsSumm
                 sql &= "," & J0104
                 sql &= "," & (J0101 - J0102 + J0103 + J0104)
                 sql &= ");"
+                db.ExecuteSql(sql)
+            Else
                 db.ExecuteSql(sql)
             End If
 

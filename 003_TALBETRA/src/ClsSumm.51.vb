@@ -81,8 +81,6 @@ Partial Public Class ClsSumm
 			+ " group by nendo, tcd;"
 
 		Try
-			'データクリア
-			Call db.ExecuteSql(mySQL)
 
 			tb1DR = db.ExecuteSql2(sql1)
 			' With no rows nothing is inserted, yet the method still returns True.
@@ -297,7 +295,11 @@ Partial Public Class ClsSumm
 				sql2 += "," & (J0101 - J0102 + J0103 + J0104)
 				sql2 += ");"
 
+				'データクリア
+				Call db.ExecuteSql(mySQL)
 				Call db.ExecuteSql(sql2)
+			Else
+				Call db.ExecuteSql(mySQL)
 			End If
 			' The result is never False: every failure leaves through the rethrow below.
 			JBB0集3 = True

@@ -13,8 +13,8 @@ Partial Public Class ClsSumm
 
     ''' <summary>
     ''' Rebuilds the HCD 999 total row of JBNC11 for the year in gﾈﾝﾄﾞ and the prefecture in
-    ''' gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, from the branch rows of JISNC11. The steps run in order: delete the old
-    ''' total, sum the included branches, then insert one row.
+    ''' gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, from the branch rows of JISNC11. The steps run in order: sum the included
+    ''' branches, delete the old total, then insert one row.
     ''' </summary>
     Function JBC11集1() As Boolean
         Dim dtA As OdbcDataReader = Nothing
@@ -33,8 +33,8 @@ Partial Public Class ClsSumm
         chkkey = gﾈﾝﾄﾞ.ToString("yyyy") + "000000" + gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString("d2") + "99901"
         sqlC = "delete from JBNC11"
         ' The delete matches only year, prefecture and HCD 999. It therefore clears total rows of
-        ' every DIV and TUKI. It also runs before the select, so when no branch qualifies the old
-        ' total is gone and no new one is written.
+        ' every DIV and TUKI. It runs after the sums have been read, and also when no branch
+        ' qualifies: the old total is then gone and no new one is written.
         sqlC += " where nendo = '" & gﾈﾝﾄﾞ & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " and hcd = 999;"
 
         sql = "select "
@@ -120,7 +120,6 @@ Partial Public Class ClsSumm
         ' clause, the grouping yields at most one row.
         sql += "  where tb1.NENDO =  " & "'" & gﾈﾝﾄﾞ & "'" & "  and  tb1.TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " and  tb1.HCD between 001 and 299  and   (select J_ADD from 報告マスタ where  TCD = tb1.TCD  and  HCD = tb1.HCD)  = 1 group by nendo, tcd;"
         Try
-            db.ExecuteSql(sqlC)
             dtA = db.ExecuteSql2(sql)
             If dtA.HasRows = True Then
                 ' Only the first row is read. The single year and prefecture in the grouping leave
@@ -540,7 +539,10 @@ Partial Public Class ClsSumm
                 ss += "," & (fJ5016 + fJ5036 + fJ5066 + fJ5086).ToString
                 ss += ");"
 
+                db.ExecuteSql(sqlC)
                 db.ExecuteSql(ss)
+            Else
+                db.ExecuteSql(sqlC)
             End If
 
             ' Ret becomes True even when no branch qualified. Every exception is rethrown, so the

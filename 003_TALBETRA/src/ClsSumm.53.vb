@@ -28,8 +28,8 @@ Partial Public Class ClsSumm
         wkCHKKEY = gﾈﾝﾄﾞ.ToString("yyyy") & "000000" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString("d2") & "99901"
 
         sql3 = "delete from JBNC11A"
-        ' The old total row is deleted first so a rerun replaces it instead of adding a second hcd
-        ' 999 row. If a later step throws, this row is already gone.
+        ' The old total row is deleted before the insert so a rerun replaces it instead of adding a
+        ' second hcd 999 row. It is deleted only after the sums have been read.
         sql3 = sql3 & " where nendo = '" & gﾈﾝﾄﾞ & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " and hcd = 999;"
 
         sql1 = "select "
@@ -94,10 +94,9 @@ Partial Public Class ClsSumm
                 " group by nendo, tcd;"
 
         Try
-            db.ExecuteSql(sql3)
             sdr = db.ExecuteSql2(sql1)
 
-            ' With no counted offices, nothing is inserted, but the old total stays deleted and
+            ' With no counted offices, nothing is inserted, but the old total is still deleted and
             ' the function still returns True.
             If sdr.HasRows Then
 
@@ -343,7 +342,10 @@ Partial Public Class ClsSumm
 
                 sql2 += ");"
 
+                db.ExecuteSql(sql3)
                 db.ExecuteSql(sql2)
+            Else
+                db.ExecuteSql(sql3)
             End If
 
             ret = True

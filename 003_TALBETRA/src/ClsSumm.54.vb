@@ -22,9 +22,9 @@ Partial Public Class ClsSumm
         ' & "88802", 17 characters in all.
         chkkey = gﾈﾝﾄﾞ.ToString("yyyy") & "000000" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString("d2") & "88802"
 
-        ' The delete runs first and does not depend on the select. When no unit qualifies, the old
-        ' total is removed and no new row is written, so the prefecture is left with no 888 row
-        ' for the year.
+        ' The delete runs after the sums have been read, just before the insert. When no unit
+        ' qualifies, the old total is still removed and no new row is written, so the prefecture
+        ' is left with no 888 row for the year.
         sql1 = "delete from JBNC11"
         sql1 = sql1 & " where nendo = '" & gﾈﾝﾄﾞ & "'" & " and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " and hcd = 888;"
 
@@ -107,9 +107,7 @@ Partial Public Class ClsSumm
         sql = sql & " from JISNC11 as tb1"
         sql = sql & "  where tb1.NENDO =  " & "'" & gﾈﾝﾄﾞ & "'"
         sql = sql & "  and  tb1.TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString
-        ' The range stops at 887, so the total row with HCD 888 is never part of its own sum. If
-        ' the range is widened past 887, the old total must still be gone before this query runs,
-        ' or it would be counted twice.
+        ' The range stops at 887, so the total row with HCD 888 is never part of its own sum.
         sql = sql & " and  tb1.HCD between 300 and 887"
         ' Only units whose 報告マスタ row has J_ADD = 1 are summed. A unit with no master row gets NULL
         ' from this subquery, the comparison fails, and the unit is left out. The subquery must
@@ -225,8 +223,6 @@ Partial Public Class ClsSumm
 
         Try
             'SQL
-            'コマンドを実行_
-            Call db.ExecuteSql(sql1)
 
             'データリーダー取得
             reader = db.ExecuteSql2(sql)
@@ -649,7 +645,10 @@ Partial Public Class ClsSumm
 
                 'SQL
                 'コマンドを実行_
+                Call db.ExecuteSql(sql1)
                 Call db.ExecuteSql(wsql)
+            Else
+                Call db.ExecuteSql(sql1)
             End If
 
             fl = True

@@ -84,9 +84,9 @@ Partial Public Class ClsSumm
         ' a single Read is enough.
         strSQL_s += " group by nendo, tcd;"
         Try
-            ' The delete runs before the select. When no report qualifies, the old summary is
-            ' still removed and nothing replaces it, and the method still returns True.
-            db.ExecuteSql(strSQL_u)
+            ' The delete runs after the sums have been read, just before the insert. When no report
+            ' qualifies, the old summary is still removed and nothing replaces it, and the method
+            ' still returns True.
             dtr = db.ExecuteSql2(strSQL_s)
             If dtr.HasRows Then
                 dtr.Read()
@@ -406,7 +406,10 @@ Partial Public Class ClsSumm
 
                 strSQL_i += ");"
 
+                db.ExecuteSql(strSQL_u)
                 db.ExecuteSql(strSQL_i)
+            Else
+                db.ExecuteSql(strSQL_u)
             End If
             ret = True
         Catch ex As Exception

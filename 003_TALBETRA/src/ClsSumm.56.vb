@@ -123,11 +123,9 @@ Partial Public Class ClsSumm
                   " group by nendo, tcd;"
 
         Try
-            ' The delete runs before the select and whether or not any company rows are found.
-            ' With no matching returns, the old summary row is removed and none is written.
-            ' Because the statements run one by one, a failure after this point leaves the
-            ' prefecture without a summary row.
-            db.ExecuteSql(strSQL3)
+            ' The delete runs after the sums have been read, just before the insert, and also
+            ' when no company rows are found: with no matching returns, the old summary row is
+            ' removed and none is written. A failure while reading the sums leaves it in place.
             odRead = db.ExecuteSql2(strSQL)
 
             If odRead.HasRows = True Then
@@ -642,7 +640,10 @@ Partial Public Class ClsSumm
 
                 strSQL2 += ");"
 
+                db.ExecuteSql(strSQL3)
                 db.ExecuteSql(strSQL2)
+            Else
+                db.ExecuteSql(strSQL3)
             End If
             ' This is set even when no rows were found. Every failure is rethrown, so the function
             ' never returns False.

@@ -78,17 +78,15 @@ Partial Public Class ClsSumm
         strSql_sel = strSql_sel & "  where tb1.NENDO =  '" & gﾈﾝﾄﾞ & "'  and  tb1.TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " and  tb1.HCD between 001 and 887  and   (select J_ADD from 報告マスタ where  TCD = tb1.TCD  and  HCD = tb1.HCD)  = 1 group by nendo, tcd;"
 
         Try
-            '----DELETE実行------
-            db.ExecuteSql(strSql_del)
             '----SELECT-INSERT実行------
             dbdr = db.ExecuteSql2(strSql_sel)
-            ' When no unit qualifies, the delete above has still run, no row is inserted, and the
+            ' When no unit qualifies, the delete below still runs, no row is inserted, and the
             ' method returns True.
             If dbdr.HasRows Then
                 dbdr.Read()
 
                 ' SUM is NULL when every value in the group is NULL. CDec throws on DBNull, so
-                ' such a column fails the whole run after the delete.
+                ' such a column fails the whole run, before the delete.
                 Dim tb1_J1101 As Decimal = CDec(dbdr("tb1_J1101"))
                 Dim tb1_J1102 As Decimal = CDec(dbdr("tb1_J1102"))
                 Dim tb1_J1106 As Decimal = CDec(dbdr("tb1_J1106"))
@@ -303,8 +301,12 @@ Partial Public Class ClsSumm
 
 
                 strSql2 = strSql2 & ");"
+                '----DELETE実行------
+                db.ExecuteSql(strSql_del)
                 '----INSERT実行------
                 db.ExecuteSql(strSql2)
+            Else
+                db.ExecuteSql(strSql_del)
             End If
             '----FINISH処理------
             bRtn = True

@@ -90,9 +90,8 @@ Partial Public Class ClsSumm
                                 " and   (select J_ADD from 報告マスタ where  TCD = tb1.TCD  and  HCD = tb1.HCD) " & " = 1 group by nendo, tcd;"
 
         Try
-            ' The delete runs before the select and the insert. If no office qualifies, the
-            ' combined record stays removed and nothing replaces it.
-            db.ExecuteSql(delXML)
+            ' The delete runs after the sums have been read, just before the insert. If no office
+            ' qualifies, the combined record is still removed and nothing replaces it.
 
             dr = db.ExecuteSql2(selXML)
 
@@ -273,8 +272,11 @@ Partial Public Class ClsSumm
 
                 insXML = insXML & ");"
 
+                db.ExecuteSql(delXML)
                 db.ExecuteSql(insXML)
 
+            Else
+                db.ExecuteSql(delXML)
             End If
 
             updFLG = True

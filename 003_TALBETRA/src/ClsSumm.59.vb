@@ -132,10 +132,6 @@ Partial Public Class ClsSumm
 #End Region
 
         Try
-            ' The delete runs before the select and separately from it. When no unit qualifies,
-            ' the old total is gone and no new one is written, yet the function still returns
-            ' True.
-            db.ExecuteSql(strSqlinsert)
             dataReader = db.ExecuteSql2(strSql)
 
 #Region "JBC12の作成_ループ処理"
@@ -182,6 +178,7 @@ Partial Public Class ClsSumm
                 ItemEJ6041 = dataReader("tb1_J6041")
                 ItemEJ7014 = dataReader("tb1_J7014")
 
+                db.ExecuteSql(strSqlinsert)
                 ' The order of the values appended below must match this column list exactly, with
                 ' each x019 subtotal placed after its group's last figure. A column added here
                 ' needs its value at the same position.
@@ -348,13 +345,15 @@ Partial Public Class ClsSumm
                 ' JB7014
                 strSqlinsert += "," & ItemEJ7014
 
-                ' The statement is complete only here. An exception before this point leaves the
-                ' table without the total row removed at the start.
+                ' The statement is complete only here. The old total row was removed just before the
+                ' insert text was built, after the sums had been read.
                 strSqlinsert += ");"
 
                 ' JBC12テーブルへのインサート処理
                 db.ExecuteSql(strSqlinsert)
 
+            Else
+                db.ExecuteSql(strSqlinsert)
             End If
 
 #End Region
@@ -368,8 +367,8 @@ Partial Public Class ClsSumm
 
         Finally
 
-            ' The reader is still Nothing if the delete or the select threw, so it is disposed
-            ' only when it was opened.
+            ' The reader is still Nothing if the select threw, so it is disposed only when it was
+            ' opened.
             If dataReader IsNot Nothing Then
                 dataReader.Dispose()
             End If

@@ -25,8 +25,8 @@ Partial Public Class ClsSumm
         CHKKEY = gﾈﾝﾄﾞ.ToString("yyyy") & "000000" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString("d2") & "99901"
 
         ' Removes the earlier summary row so a rerun does not leave two HCD 999 rows for the same
-        ' year and prefecture. It runs before the select. When no report qualifies, the old row is
-        ' gone and no new one is written.
+        ' year and prefecture. It runs after the sums have been read, just before the insert. When
+        ' no report qualifies, the old row is still deleted and no new one is written.
         sqlD = "delete from JBNC13"
         ' 999 must match the HCD written by the insert, or the delete misses the row it is meant
         ' to replace.
@@ -198,8 +198,6 @@ Partial Public Class ClsSumm
 
         Try
 
-            '既存ﾚｺｰﾄﾞを削除
-            Call db.ExecuteSql(sqlD)
 
             reader = db.ExecuteSql2(sql)
             ' When nothing qualifies, the insert is skipped and the method still reports success.
@@ -209,7 +207,7 @@ Partial Public Class ClsSumm
                 Call reader.Read()
 
                 ' A sum is NULL when the column is NULL in every counted report. Converting that
-                ' DBNull to Decimal throws, and the run fails after the delete has already run.
+                ' DBNull to Decimal throws, and the run fails before the delete has run.
                 Dim wJ1011 As Decimal = reader.Item("tb1_J1011")
                 Dim wJ1012 As Decimal = reader.Item("tb1_J1012")
                 Dim wJ1013 As Decimal = reader.Item("tb1_J1013")
@@ -871,9 +869,13 @@ Partial Public Class ClsSumm
 
                 sqlI = sqlI & ");"
 
+                '既存ﾚｺｰﾄﾞを削除
+                Call db.ExecuteSql(sqlD)
                 ' Runs only when the select returned a row. Otherwise the prefecture has no
                 ' summary row for the year until the next run that finds reports.
                 Call db.ExecuteSql(sqlI)
+            Else
+                Call db.ExecuteSql(sqlD)
             End If
 
             RET = True

@@ -10,7 +10,7 @@ Partial Public Class ClsSumm
     ''' </summary>
     Public Function JBC13集2() As Boolean
         ' Replaces this year's HCD 888 summary row for the region in JBNC13 with totals from
-        ' JISNC13. The steps run in this order: delete, then select, then insert.
+        ' JISNC13. The steps run in this order: select, then delete, then insert.
         Dim res As Odbc.OdbcDataReader = Nothing
         ' This is set to True only after every statement has run. The Catch always throws, so the
         ' method either returns True or raises an exception and never returns False.
@@ -25,8 +25,8 @@ Partial Public Class ClsSumm
         ' "20160000000788802", which is 17 characters.
         Dim W_CHKKEY As String = gﾈﾝﾄﾞ.ToString("yyyy") & "000000" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString("d2") & "88802"
 
-        ' The previous 888 row is removed first, so a rerun replaces the summary instead of adding
-        ' a second row.
+        ' The previous 888 row is removed before the insert, so a rerun replaces the summary
+        ' instead of adding a second row.
         UpSQL = "delete from JBNC13"
         UpSQL += " where nendo = '" & gﾈﾝﾄﾞ & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " and hcd = 888;"
 
@@ -188,10 +188,9 @@ Partial Public Class ClsSumm
         Try
 
 
-            ' The old row is deleted before the totals are read. When no body qualifies, nothing
-            ' is inserted and the method still returns True, so the region is left with no 888
-            ' row.
-            db.ExecuteSql(UpSQL)
+            ' The old row is deleted after the totals are read, just before the insert. When no
+            ' body qualifies, it is still deleted, nothing is inserted and the method still returns
+            ' True, so the region is left with no 888 row.
 
             ' SUM returns NULL when every included value in a column is NULL. The Decimal
             ' assignments below then fail and the call ends in the wrapped exception, so each
@@ -688,7 +687,10 @@ Partial Public Class ClsSumm
 
                 InsSQL += ");"
 
+                db.ExecuteSql(UpSQL)
                 db.ExecuteSql(InsSQL)
+            Else
+                db.ExecuteSql(UpSQL)
             End If
 
             re = True

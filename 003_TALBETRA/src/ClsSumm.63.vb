@@ -195,10 +195,9 @@ Partial Public Class ClsSumm
 
         Try
 
-            ' The old total row is removed before the new figures are read. If the select then
-            ' returns no rows, or the insert fails, this year and prefecture are left with no
-            ' total row.
-            db.ExecuteSql(dSQL)
+            ' The old total row is removed after the new figures are read, just before the insert.
+            ' If the select returns no rows, or the insert fails, this year and prefecture are left
+            ' with no total row.
 
             dbr = db.ExecuteSql2(tSQL)
 
@@ -210,8 +209,7 @@ Partial Public Class ClsSumm
 
                 ' Each sum comes back as an object and is converted to Decimal implicitly. If
                 ' every matching value in a column is NULL, SUM returns NULL and the DBNull cannot
-                ' convert. The exception then reaches the Catch below, after the delete has
-                ' already run.
+                ' convert. The exception then reaches the Catch below, before the delete has run.
                 Dim J1011 As Decimal = dbr("tb1_J1011")
                 Dim J1012 As Decimal = dbr("tb1_J1012")
                 Dim J1013 As Decimal = dbr("tb1_J1013")
@@ -760,8 +758,11 @@ Partial Public Class ClsSumm
 
                 iSQL &= ");"
 
+                db.ExecuteSql(dSQL)
                 db.ExecuteSql(iSQL)
 
+            Else
+                db.ExecuteSql(dSQL)
             End If
 
             ' Reached only after both statements ran without error. Every failure throws, so False
@@ -773,8 +774,8 @@ Partial Public Class ClsSumm
             ' the inner exception.
             Throw New Exception("JBC13集3 " & ex.Message, ex)
         Finally
-            ' The reader is disposed on every path. If the delete or the select failed, dbr is
-            ' still Nothing and is skipped.
+            ' The reader is disposed on every path. If the select failed, dbr is still Nothing and
+            ' is skipped.
             If dbr IsNot Nothing Then
                 dbr.Dispose()
             End If

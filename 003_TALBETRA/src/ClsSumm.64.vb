@@ -27,8 +27,8 @@ Partial Public Class ClsSumm
         '削除
         Dim dsql As String
 
-        ' The delete runs even when the select finds no rows. In that case the old summary is
-        ' removed and none is written.
+        ' The delete runs after the sums have been read, and also when the select finds no rows.
+        ' In that case the old summary is removed and none is written.
         dsql = "delete from JBNC2"
         ' The year text is built the same way as in the select filter, so both match the same
         ' rows. Change the two together.
@@ -69,7 +69,6 @@ Partial Public Class ClsSumm
                       " group by nendo, tcd;"
         Try
 
-            db.ExecuteSql(dsql)
 
             rs = db.ExecuteSql2(wSql)
 
@@ -183,8 +182,11 @@ Partial Public Class ClsSumm
 
                 Sql += ");"
 
+                db.ExecuteSql(dsql)
                 db.ExecuteSql(Sql)
 
+            Else
+                db.ExecuteSql(dsql)
             End If
 
             functionReturnValue = True
@@ -259,7 +261,6 @@ Partial Public Class ClsSumm
                       " group by nendo, tcd;"
         Try
 
-            db.ExecuteSql(dsql)
 
             rs = db.ExecuteSql2(wSql)
 
@@ -364,8 +365,11 @@ Partial Public Class ClsSumm
 
                 Sql += ");"
 
+                db.ExecuteSql(dsql)
                 db.ExecuteSql(Sql)
 
+            Else
+                db.ExecuteSql(dsql)
             End If
 
             functionReturnValue = True

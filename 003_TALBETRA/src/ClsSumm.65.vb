@@ -44,8 +44,8 @@ Partial Public Class ClsSumm
         WKEY = gﾈﾝﾄﾞ.ToString("yyyy") & "000000" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString("d2") & "00003"
         WDIV = "03"
         Wsql = "delete from JBNC2"
-        ' The summary row with hcd 0 is deleted before the totals are read. If the select later
-        ' finds no rows, nothing is inserted, the row stays deleted and the function still returns
+        ' The summary row with hcd 0 is deleted after the totals are read. If the select finds no
+        ' rows, nothing is inserted, the row is still deleted and the function still returns
         ' True.
         Wsql += " where nendo = '" & gﾈﾝﾄﾞ & "' and tcd = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " and hcd = 000;"
 
@@ -83,7 +83,6 @@ Partial Public Class ClsSumm
 
         Try
 
-            db.ExecuteSql(Wsql)
             rs = db.ExecuteSql2(Wsql2)
 
             If rs.HasRows Then
@@ -116,6 +115,7 @@ Partial Public Class ClsSumm
                 W53 = waedr_J0031 - waedr_J0032 - waedr_J0034 - waedr_J0035
                 W54 = waedr_J0041 - waedr_J0042 - waedr_J0044 - waedr_J0045
 
+                db.ExecuteSql(Wsql)
                 Wsql = "insert into JBNC2("
                 Wsql += "  NENDO" 'KEY
                 Wsql += " ,TUKI"
@@ -198,6 +198,8 @@ Partial Public Class ClsSumm
 
                 db.ExecuteSql(Wsql)
 
+            Else
+                db.ExecuteSql(Wsql)
             End If
 
             JBC2集3 = True

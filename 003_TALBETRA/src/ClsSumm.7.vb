@@ -4,9 +4,9 @@ Partial Public Class ClsSumm
 
 
     ''' <summary>
-    ''' This builds the aggregate row in JISY092公 for the current year and region. It deletes the
-    ''' previous row, sums the JISY092 rows of the bodies included by 報告マスタ, and adds derived
-    ''' columns, subtotals, grand totals and their ratio. It returns True whenever no exception
+    ''' This builds the aggregate row in JISY092公 for the current year and region. It sums the
+    ''' JISY092 rows of the bodies included by 報告マスタ, adds derived columns, subtotals, grand
+    ''' totals and their ratio, and replaces the previous row with the result. It returns True whenever no exception
     ''' occurs, including when there was nothing to sum.
     ''' </summary>
     Public Function J07013公集1() As Boolean
@@ -145,8 +145,6 @@ Partial Public Class ClsSumm
               & " group by nendo, tcd;"
 
         Try
-            'sql2実行
-            db.ExecuteSql(sql2)
 
             dt = CType(db.ExecuteSql2(Wsql), OdbcDataReader)
             Dim k1 As Decimal
@@ -259,8 +257,9 @@ Partial Public Class ClsSumm
             Dim J0810 As Decimal
 
 
-            ' When no body qualifies, nothing is inserted. The earlier aggregate is still gone
-            ' because the delete already ran, and the function still returns True.
+            ' When no body qualifies, nothing is inserted. The earlier aggregate is still deleted
+            ' (Else below), and the function still returns True. Otherwise it is deleted only after
+            ' the sums have been read, just before the insert.
             If dt.HasRows Then
 
                 ' A single Read is enough because the grouped select returns at most one row.
@@ -665,8 +664,12 @@ Partial Public Class ClsSumm
                 insSql &= ",'" & Now & "'"
                 insSql &= ");"
 
+                'sql2実行
+                db.ExecuteSql(sql2)
                 db.ExecuteSql(insSql)
 
+            Else
+                db.ExecuteSql(sql2)
             End If
 
             flg = True

@@ -153,7 +153,6 @@ Partial Public Class ClsSumm
         strSQL1 = strSQL1 & " group by nendo, tcd;"
 
         Try
-            Call db.ExecuteSql(strSQLDel)  '公集計表の部分を削除 ロールバック対策
             dr = db.ExecuteSql2(strSQL1)
 
             ' With no qualifying rows nothing is inserted, yet the method still returns True. The
@@ -597,10 +596,13 @@ Partial Public Class ClsSumm
                 strSQL = strSQL & ",'" & Now & "'"    'CDATE
                 strSQL = strSQL & ");"
 
+                Call db.ExecuteSql(strSQLDel)  '公集計表の部分を削除 ロールバック対策
                 Call db.ExecuteSql(strSQL)
+            Else
+                Call db.ExecuteSql(strSQLDel)
             End If
 
-            ' rt is set only after the delete, the select and any insert have all succeeded.
+            ' rt is set only after the select, the delete and any insert have all succeeded.
             rt = True
 
         Catch ex As Exception

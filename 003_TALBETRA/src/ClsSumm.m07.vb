@@ -2,8 +2,8 @@ Partial Public Class ClsSumm
 
 
     ''' <summary>
-    ''' Rebuilds one summary row in JISY082公 for the year and prefecture. It deletes the old row,
-    ''' sums JISY082 over insurers 1 to 299 whose 報告マスタ J_ADD is 1, and inserts the totals with
+    ''' Rebuilds one summary row in JISY082公 for the year and prefecture. It sums JISY082 over
+    ''' insurers 1 to 299 whose 報告マスタ J_ADD is 1, deletes the old row, and inserts the totals with
     ''' remainders, estimate totals and a ratio. It returns True whenever it returns at all, because
     ''' every exception is rethrown.
     ''' </summary>
@@ -154,10 +154,9 @@ Partial Public Class ClsSumm
 
         Try
 
-            ' The delete runs before the select and is not undone. When no insurer qualifies, the
-            ' method returns True with the old row gone and nothing inserted. If a later step
-            ' throws, the old row also stays deleted.
-            db.ExecuteSql(SQL_del)
+            ' The delete runs after the sums have been read, just before the insert. When no
+            ' insurer qualifies, the method returns True with the old row gone and nothing
+            ' inserted. If reading the sums throws, the old row stays.
 
             RSS = db.ExecuteSql2(SQL_sel)
 
@@ -677,7 +676,10 @@ Partial Public Class ClsSumm
                 SQL_ins &= ",'" & Now & "'"
                 SQL_ins &= ");"
 
+                db.ExecuteSql(SQL_del)
                 db.ExecuteSql(SQL_ins)
+            Else
+                db.ExecuteSql(SQL_del)
             End If
 
             ' Reached both when a row was inserted and when the select found nothing. Callers
@@ -689,8 +691,8 @@ Partial Public Class ClsSumm
             ' the inner exception.
             Throw New Exception("J07015公集1 " & ex.Message, ex)
         Finally
-            ' The reader is disposed on every path. It is Nothing only when the delete or
-            ' ExecuteSql2 threw before a reader was assigned.
+            ' The reader is disposed on every path. It is Nothing only when ExecuteSql2 threw
+            ' before a reader was assigned.
             If RSS IsNot Nothing Then
                 RSS.Dispose()
             End If
