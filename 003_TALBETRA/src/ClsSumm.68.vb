@@ -194,10 +194,10 @@ Partial Public Class ClsSumm
                     sql += "," & dr("tb1_HCD")
                     sql += "," & typ
                     sql += ",'" & w_key & "'"
-                    sql += "," & dr("tb1_J0141")
-                    sql += "," & dr("tb1_J0142")
-                    sql += "," & dr("tb1_J0143")
-                    sql += "," & dr("tb1_J0144")
+                    sql += "," & If(IsDBNull(dr("tb1_J0141")), 0, dr("tb1_J0141"))
+                    sql += "," & If(IsDBNull(dr("tb1_J0142")), 0, dr("tb1_J0142"))
+                    sql += "," & If(IsDBNull(dr("tb1_J0143")), 0, dr("tb1_J0143"))
+                    sql += "," & If(IsDBNull(dr("tb1_J0144")), 0, dr("tb1_J0144"))
                     sql += ");"
 
                     db.ExecuteSql(sql)
@@ -293,10 +293,10 @@ Partial Public Class ClsSumm
                     sql += "," & dr("tb1_HCD")
                     sql += "," & typ
                     sql += ",'" & w_key & "'"
-                    sql += "," & dr("tb1_J0141")
-                    sql += "," & dr("tb1_J0142")
-                    sql += "," & dr("tb1_J0143")
-                    sql += "," & dr("tb1_J0144")
+                    sql += "," & If(IsDBNull(dr("tb1_J0141")), 0, dr("tb1_J0141"))
+                    sql += "," & If(IsDBNull(dr("tb1_J0142")), 0, dr("tb1_J0142"))
+                    sql += "," & If(IsDBNull(dr("tb1_J0143")), 0, dr("tb1_J0143"))
+                    sql += "," & If(IsDBNull(dr("tb1_J0144")), 0, dr("tb1_J0144"))
                     sql += ");"
 
                     db.ExecuteSql(sql)
@@ -392,10 +392,10 @@ Partial Public Class ClsSumm
                     sql += "," & dr("tb1_HCD")
                     sql += "," & typ
                     sql += ",'" & w_key & "'"
-                    sql += "," & dr("tb1_J0121")
-                    sql += "," & dr("tb1_J0122")
-                    sql += "," & dr("tb1_J0123")
-                    sql += "," & dr("tb1_J0124")
+                    sql += "," & If(IsDBNull(dr("tb1_J0121")), 0, dr("tb1_J0121"))
+                    sql += "," & If(IsDBNull(dr("tb1_J0122")), 0, dr("tb1_J0122"))
+                    sql += "," & If(IsDBNull(dr("tb1_J0123")), 0, dr("tb1_J0123"))
+                    sql += "," & If(IsDBNull(dr("tb1_J0124")), 0, dr("tb1_J0124"))
                     sql += ");"
 
                     db.ExecuteSql(sql)
