@@ -119,63 +119,63 @@ Partial Public Class ClsSumm
                     ' J1045 is taken from the same slot suffix.
                     If rs("J104101") <> 0 Then
                         ' Quotes in the name are doubled so the string literal stays closed.
-                        WkSql &= SqlIns & "'" & rs("J100201").ToString().Replace("'", "''") & "','''," & rs("J104101") & "," & rs("J104501") & ");"
+                        WkSql &= SqlIns & "'" & rs("J100201").ToString().Replace("'", "''") & "',''," & rs("J104101") & "," & rs("J104501") & ");"
                     End If
 
                     If rs("J104102") <> 0 Then
-                        WkSql &= SqlIns & "'" & rs("J100202").ToString().Replace("'", "''") & "','''," & rs("J104102") & "," & rs("J104502") & ");"
+                        WkSql &= SqlIns & "'" & rs("J100202").ToString().Replace("'", "''") & "',''," & rs("J104102") & "," & rs("J104502") & ");"
                     End If
 
                     If rs("J104103") <> 0 Then
-                        WkSql &= SqlIns & "'" & rs("J100203").ToString().Replace("'", "''") & "','''," & rs("J104103") & "," & rs("J104503") & ");"
+                        WkSql &= SqlIns & "'" & rs("J100203").ToString().Replace("'", "''") & "',''," & rs("J104103") & "," & rs("J104503") & ");"
                     End If
 
                     If rs("J104104") <> 0 Then
-                        WkSql &= SqlIns & "'" & rs("J100204").ToString().Replace("'", "''") & "','''," & rs("J104104") & "," & rs("J104504") & ");"
+                        WkSql &= SqlIns & "'" & rs("J100204").ToString().Replace("'", "''") & "',''," & rs("J104104") & "," & rs("J104504") & ");"
                     End If
 
                     If rs("J104105") <> 0 Then
-                        WkSql &= SqlIns & "'" & rs("J100205").ToString().Replace("'", "''") & "','''," & rs("J104105") & "," & rs("J104505") & ");"
+                        WkSql &= SqlIns & "'" & rs("J100205").ToString().Replace("'", "''") & "',''," & rs("J104105") & "," & rs("J104505") & ");"
                     End If
 
                     If rs("J104106") <> 0 Then
-                        WkSql &= SqlIns & "'" & rs("J100206").ToString().Replace("'", "''") & "','''," & rs("J104106") & "," & rs("J104506") & ");"
+                        WkSql &= SqlIns & "'" & rs("J100206").ToString().Replace("'", "''") & "',''," & rs("J104106") & "," & rs("J104506") & ");"
                     End If
 
                     If rs("J104107") <> 0 Then
-                        WkSql &= SqlIns & "'" & rs("J100207").ToString().Replace("'", "''") & "','''," & rs("J104107") & "," & rs("J104507") & ");"
+                        WkSql &= SqlIns & "'" & rs("J100207").ToString().Replace("'", "''") & "',''," & rs("J104107") & "," & rs("J104507") & ");"
                     End If
 
                     If rs("J104108") <> 0 Then
-                        WkSql &= SqlIns & "'" & rs("J100208").ToString().Replace("'", "''") & "','''," & rs("J104108") & "," & rs("J104508") & ");"
+                        WkSql &= SqlIns & "'" & rs("J100208").ToString().Replace("'", "''") & "',''," & rs("J104108") & "," & rs("J104508") & ");"
                     End If
 
                     If rs("J104109") <> 0 Then
-                        WkSql &= SqlIns & "'" & rs("J100209").ToString().Replace("'", "''") & "','''," & rs("J104109") & "," & rs("J104509") & ");"
+                        WkSql &= SqlIns & "'" & rs("J100209").ToString().Replace("'", "''") & "',''," & rs("J104109") & "," & rs("J104509") & ");"
                     End If
 
                     If rs("J104110") <> 0 Then
-                        WkSql &= SqlIns & "'" & rs("J100210").ToString().Replace("'", "''") & "','''," & rs("J104110") & "," & rs("J104510") & ");"
+                        WkSql &= SqlIns & "'" & rs("J100210").ToString().Replace("'", "''") & "',''," & rs("J104110") & "," & rs("J104510") & ");"
                     End If
 
                     If rs("J104111") <> 0 Then
-                        WkSql &= SqlIns & "'" & rs("J100211").ToString().Replace("'", "''") & "','''," & rs("J104111") & "," & rs("J104511") & ");"
+                        WkSql &= SqlIns & "'" & rs("J100211").ToString().Replace("'", "''") & "',''," & rs("J104111") & "," & rs("J104511") & ");"
                     End If
 
                     If rs("J104112") <> 0 Then
-                        WkSql &= SqlIns & "'" & rs("J100212").ToString().Replace("'", "''") & "','''," & rs("J104112") & "," & rs("J104512") & ");"
+                        WkSql &= SqlIns & "'" & rs("J100212").ToString().Replace("'", "''") & "',''," & rs("J104112") & "," & rs("J104512") & ");"
                     End If
 
                     If rs("J104113") <> 0 Then
-                        WkSql &= SqlIns & "'" & rs("J100213").ToString().Replace("'", "''") & "','''," & rs("J104113") & "," & rs("J104513") & ");"
+                        WkSql &= SqlIns & "'" & rs("J100213").ToString().Replace("'", "''") & "',''," & rs("J104113") & "," & rs("J104513") & ");"
                     End If
 
                     If rs("J104114") <> 0 Then
-                        WkSql &= SqlIns & "'" & rs("J100214").ToString().Replace("'", "''") & "','''," & rs("J104114") & "," & rs("J104514") & ");"
+                        WkSql &= SqlIns & "'" & rs("J100214").ToString().Replace("'", "''") & "',''," & rs("J104114") & "," & rs("J104514") & ");"
                     End If
 
                     If rs("J104115") <> 0 Then
-                        WkSql &= SqlIns & "'" & rs("J100215").ToString().Replace("'", "''") & "','''," & rs("J104115") & "," & rs("J104515") & ");"
+                        WkSql &= SqlIns & "'" & rs("J100215").ToString().Replace("'", "''") & "',''," & rs("J104115") & "," & rs("J104515") & ");"
                     End If
 
                     ' An office whose fifteen values are all zero sends nothing.
