@@ -167,7 +167,7 @@ Partial Public Class ClsSumm
                     strsql &= ",'" & dr("J0002").ToString().Replace("'", "''") & "'"
 
                     ' The category name comes from 附表大区分 for 区分 2 in the same year.
-                    strsql &= ",'" & Refer("附表大区分", "大名称", "NENDO ='" & gﾈﾝﾄﾞ & "' And 区分 = 2 And 大CD ='" & dr("J0002").ToString().Replace("'", "''") & "'", "") & "'"
+                    strsql &= ",'" & Refer("附表大区分", "大名称", "NENDO ='" & gﾈﾝﾄﾞ & "' And 区分 = 2 And 大CD ='" & dr("J0002").ToString().Replace("'", "''") & "'", "").ToString().Replace("'", "''") & "'"
                     strsql &= "," & dr("CNT")
                     strsql &= "," & dr("J0041")
                     strsql &= "," & dr("J0045")
