@@ -65,7 +65,7 @@ Partial Public Class ClsSumm
                     strSQL2 += "," & Me.gdiv
                     strSQL2 += ",'" & gchkkey & "'"
                     strSQL2 += ",'" & dA8("J0002") & "'"
-                    strSQL2 += ",'" & Refer("附表大区分", "大名称", "NENDO ='" & Me.gﾈﾝﾄﾞ & "' And 区分 = 2 And 大CD ='" & dA8("J0002") & "'", "") & "'"
+                    strSQL2 += ",'" & Refer("附表大区分", "大名称", "NENDO ='" & Me.gﾈﾝﾄﾞ & "' And 区分 = 2 And 大CD ='" & dA8("J0002") & "'", "").Replace("'", "''") & "'"
                     strSQL2 += "," & dA8("CNT")
                     strSQL2 += "," & dA8("J0041")
                     strSQL2 += "," & dA8("J0045")

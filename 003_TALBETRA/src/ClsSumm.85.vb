@@ -161,7 +161,7 @@ Partial Public Class ClsSumm
                     strInsSQL &= ",'" & gchkkey.Replace("'", "''") & "'" '*20140516
                     strInsSQL &= ",'" & myReader("J0002").ToString().Replace("'", "''") & "'"
                     ' The category name comes from 附表大区分 entries with 区分 = 2 for the same year.
-                    strInsSQL &= ",'" & Refer("附表大区分", "大名称", "NENDO ='" & gﾈﾝﾄﾞ & "' And 区分 = 2 And 大CD ='" & myReader("J0002").ToString().Replace("'", "''") & "'", "") & "'"
+                    strInsSQL &= ",'" & Refer("附表大区分", "大名称", "NENDO ='" & gﾈﾝﾄﾞ & "' And 区分 = 2 And 大CD ='" & myReader("J0002").ToString().Replace("'", "''") & "'", "").Replace("'", "''") & "'"
                     strInsSQL &= "," & myReader("CNT")
                     strInsSQL &= "," & myReader("J0041")
 

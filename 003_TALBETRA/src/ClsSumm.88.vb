@@ -72,7 +72,7 @@ Partial Public Class ClsSumm
 
                     Insert_Sql += ",'" & myda("J0002") & "'"
 
-                    Insert_Sql += ",'" & Refer("附表大区分", "大名称", "NENDO ='" & gﾈﾝﾄﾞ & "' And 区分 = 2 And 大CD ='" & myda("J0002") & "'", "") & "'"
+                    Insert_Sql += ",'" & Refer("附表大区分", "大名称", "NENDO ='" & gﾈﾝﾄﾞ & "' And 区分 = 2 And 大CD ='" & myda("J0002") & "'", "").Replace("'", "''") & "'"
 
                     Insert_Sql += "," & myda("CNT")
                     Insert_Sql += "," & myda("J0041")
@@ -258,7 +258,7 @@ Partial Public Class ClsSumm
 
                     Insert_Sql += ",'" & myda("J0002") & "'"
 
-                    Insert_Sql += ",'" & Refer("附表大区分", "大名称", "NENDO ='" & gﾈﾝﾄﾞ & "' And 区分 = 2 And 大CD ='" & myda("J0002") & "'", "") & "'"
+                    Insert_Sql += ",'" & Refer("附表大区分", "大名称", "NENDO ='" & gﾈﾝﾄﾞ & "' And 区分 = 2 And 大CD ='" & myda("J0002") & "'", "").Replace("'", "''") & "'"
 
                     Insert_Sql += "," & myda("CNT")
                     Insert_Sql += "," & myda("J0041")
