@@ -176,6 +176,7 @@ Partial Public Class ClsSumm
         Catch ex As Exception
             Throw New Exception("JB5D集3 " & ex.Message, ex)
         Finally
+            If dv IsNot Nothing Then dv.Dispose()
             If dr IsNot Nothing Then dr.Dispose()
         End Try
     End Function
