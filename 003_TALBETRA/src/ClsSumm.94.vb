@@ -297,6 +297,7 @@ Partial Public Class ClsSumm
             ' name to its message.
             Throw New Exception("JB61集45 " & ex.Message, ex)
         Finally
+            If rs2 IsNot Nothing Then rs2.Dispose()
             If rs1 IsNot Nothing Then rs1.Dispose()
         End Try
         JB61集45 = True
