@@ -291,6 +291,7 @@ Partial Public Class ClsSumm
             ' returns True or throws, and a caller never receives False.
             Throw New Exception("JB61集6 " & ex.Message, ex)
         Finally
+            If myReader2 IsNot Nothing Then myReader2.Dispose()
             If myReader IsNot Nothing Then myReader.Dispose()
         End Try
         Return blnRetValue
