@@ -259,6 +259,7 @@ Partial Public Class ClsSumm
             ' for earlier units stay in place; nothing here wraps the loop in a transaction.
             Throw New Exception("JB61集75 " & ex.Message, ex)
         Finally
+            If reader02 IsNot Nothing Then reader02.Dispose()
             If reader01 IsNot Nothing Then reader01.Dispose()
         End Try
     End Function
