@@ -270,6 +270,7 @@ Partial Public Class ClsSumm
         Catch ex As Exception
             Throw New Exception("JB61集8 " & ex.Message, ex)
         Finally
+            If JB06Reader IsNot Nothing Then JB06Reader.Dispose()
             If myReader IsNot Nothing Then myReader.Dispose()
         End Try
     End Function
