@@ -84,10 +84,10 @@ Partial Public Class ClsSumm
                     ' "div = 09" in the delete.
                     ssql1 = ssql1 + "," & div 'DIV
                     ssql1 = ssql1 + ",'" & chkkey & "'"
-                    ssql1 = ssql1 + "," & pOdrRis("tb1_J0121")
-                    ssql1 = ssql1 + "," & pOdrRis("tb1_J0122")
-                    ssql1 = ssql1 + "," & pOdrRis("tb1_J0123")
-                    ssql1 = ssql1 + "," & pOdrRis("tb1_J0124")
+                    ssql1 = ssql1 + "," & If(IsDBNull(pOdrRis("tb1_J0121")), 0, pOdrRis("tb1_J0121"))
+                    ssql1 = ssql1 + "," & If(IsDBNull(pOdrRis("tb1_J0122")), 0, pOdrRis("tb1_J0122"))
+                    ssql1 = ssql1 + "," & If(IsDBNull(pOdrRis("tb1_J0123")), 0, pOdrRis("tb1_J0123"))
+                    ssql1 = ssql1 + "," & If(IsDBNull(pOdrRis("tb1_J0124")), 0, pOdrRis("tb1_J0124"))
 
                     ssql1 = ssql1 + ");"
 
@@ -296,10 +296,10 @@ Partial Public Class ClsSumm
                     ssql1 = ssql1 + "," & pOdrRis("tb1_HCD")        'HCD
                     ssql1 = ssql1 + "," & div 'DIV
                     ssql1 = ssql1 + ",'" & chkkey & "'"
-                    ssql1 = ssql1 + "," & pOdrRis("tb1_J0091")
-                    ssql1 = ssql1 + "," & pOdrRis("tb1_J0092")
-                    ssql1 = ssql1 + "," & pOdrRis("tb1_J0101")
-                    ssql1 = ssql1 + "," & pOdrRis("tb1_J0102")
+                    ssql1 = ssql1 + "," & If(IsDBNull(pOdrRis("tb1_J0091")), 0, pOdrRis("tb1_J0091"))
+                    ssql1 = ssql1 + "," & If(IsDBNull(pOdrRis("tb1_J0092")), 0, pOdrRis("tb1_J0092"))
+                    ssql1 = ssql1 + "," & If(IsDBNull(pOdrRis("tb1_J0101")), 0, pOdrRis("tb1_J0101"))
+                    ssql1 = ssql1 + "," & If(IsDBNull(pOdrRis("tb1_J0102")), 0, pOdrRis("tb1_J0102"))
 
                     ssql1 = ssql1 + ");"
 
@@ -382,10 +382,10 @@ Partial Public Class ClsSumm
                     ssql1 = ssql1 + "," & pOdrRis("tb1_HCD")        'HCD
                     ssql1 = ssql1 + "," & div 'DIV
                     ssql1 = ssql1 + ",'" & chkkey & "'"
-                    ssql1 = ssql1 + "," & pOdrRis("tb1_J0161")
-                    ssql1 = ssql1 + "," & pOdrRis("tb1_J0162")
-                    ssql1 = ssql1 + "," & pOdrRis("tb1_J0221")
-                    ssql1 = ssql1 + "," & pOdrRis("tb1_J0222")
+                    ssql1 = ssql1 + "," & If(IsDBNull(pOdrRis("tb1_J0161")), 0, pOdrRis("tb1_J0161"))
+                    ssql1 = ssql1 + "," & If(IsDBNull(pOdrRis("tb1_J0162")), 0, pOdrRis("tb1_J0162"))
+                    ssql1 = ssql1 + "," & If(IsDBNull(pOdrRis("tb1_J0221")), 0, pOdrRis("tb1_J0221"))
+                    ssql1 = ssql1 + "," & If(IsDBNull(pOdrRis("tb1_J0222")), 0, pOdrRis("tb1_J0222"))
 
                     ssql1 = ssql1 + ");"
 

@@ -94,10 +94,10 @@ Partial Public Class ClsSumm
                     wSQL = wSQL & "," & dr("tb1_HCD")
                     wSQL = wSQL & "," & hnb
                     wSQL = wSQL & "," & "'" & wkey & "'"
-                    wSQL = wSQL & "," & dr("tb1_J0121")
-                    wSQL = wSQL & "," & dr("tb1_J0122")
-                    wSQL = wSQL & "," & dr("tb1_J0301")
-                    wSQL = wSQL & "," & dr("tb1_J0302")
+                    wSQL = wSQL & "," & If(IsDBNull(dr("tb1_J0121")), 0, dr("tb1_J0121"))
+                    wSQL = wSQL & "," & If(IsDBNull(dr("tb1_J0122")), 0, dr("tb1_J0122"))
+                    wSQL = wSQL & "," & If(IsDBNull(dr("tb1_J0301")), 0, dr("tb1_J0301"))
+                    wSQL = wSQL & "," & If(IsDBNull(dr("tb1_J0302")), 0, dr("tb1_J0302"))
 
                     wSQL = wSQL & ");"
 
@@ -187,7 +187,7 @@ Partial Public Class ClsSumm
                     wSQL = wSQL & "," & dr("tb1_HCD")
                     wSQL = wSQL & "," & hnb
                     wSQL = wSQL & "," & "'" & wkey & "'"
-                    wSQL = wSQL & "," & dr("tb1_J0062")
+                    wSQL = wSQL & "," & If(IsDBNull(dr("tb1_J0062")), 0, dr("tb1_J0062"))
 
                     wSQL = wSQL & ");"
 
@@ -279,10 +279,10 @@ Partial Public Class ClsSumm
                     wSQL = wSQL & "," & dr("tb1_HCD")
                     wSQL = wSQL & "," & hnb
                     wSQL = wSQL & "," & "'" & wkey & "'"
-                    wSQL = wSQL & "," & dr("tb1_J0171")
-                    wSQL = wSQL & "," & dr("tb1_J0172")
-                    wSQL = wSQL & "," & dr("tb1_J0173")
-                    wSQL = wSQL & "," & dr("tb1_J0174")
+                    wSQL = wSQL & "," & If(IsDBNull(dr("tb1_J0171")), 0, dr("tb1_J0171"))
+                    wSQL = wSQL & "," & If(IsDBNull(dr("tb1_J0172")), 0, dr("tb1_J0172"))
+                    wSQL = wSQL & "," & If(IsDBNull(dr("tb1_J0173")), 0, dr("tb1_J0173"))
+                    wSQL = wSQL & "," & If(IsDBNull(dr("tb1_J0174")), 0, dr("tb1_J0174"))
                     wSQL = wSQL & ");"
                     db.ExecuteSql(wSQL)
 
@@ -371,10 +371,10 @@ Partial Public Class ClsSumm
                     wSQL = wSQL & "," & dr("tb1_HCD")
                     wSQL = wSQL & "," & hnb
                     wSQL = wSQL & "," & "'" & wkey & "'"
-                    wSQL = wSQL & "," & dr("tb1_J0171")
-                    wSQL = wSQL & "," & dr("tb1_J0172")
-                    wSQL = wSQL & "," & dr("tb1_J0173")
-                    wSQL = wSQL & "," & dr("tb1_J0174")
+                    wSQL = wSQL & "," & If(IsDBNull(dr("tb1_J0171")), 0, dr("tb1_J0171"))
+                    wSQL = wSQL & "," & If(IsDBNull(dr("tb1_J0172")), 0, dr("tb1_J0172"))
+                    wSQL = wSQL & "," & If(IsDBNull(dr("tb1_J0173")), 0, dr("tb1_J0173"))
+                    wSQL = wSQL & "," & If(IsDBNull(dr("tb1_J0174")), 0, dr("tb1_J0174"))
                     wSQL = wSQL & ");"
 
                     db.ExecuteSql(wSQL)
@@ -467,10 +467,10 @@ Partial Public Class ClsSumm
                     wSQL = wSQL & "," & dr("tb1_HCD")
                     wSQL = wSQL & "," & hnb
                     wSQL = wSQL & "," & "'" & wkey & "'"
-                    wSQL = wSQL & "," & dr("tb1_J0501")
-                    wSQL = wSQL & "," & dr("tb1_J0502")
-                    wSQL = wSQL & "," & dr("tb1_J0511")
-                    wSQL = wSQL & "," & dr("tb1_J0512")
+                    wSQL = wSQL & "," & If(IsDBNull(dr("tb1_J0501")), 0, dr("tb1_J0501"))
+                    wSQL = wSQL & "," & If(IsDBNull(dr("tb1_J0502")), 0, dr("tb1_J0502"))
+                    wSQL = wSQL & "," & If(IsDBNull(dr("tb1_J0511")), 0, dr("tb1_J0511"))
+                    wSQL = wSQL & "," & If(IsDBNull(dr("tb1_J0512")), 0, dr("tb1_J0512"))
                     wSQL = wSQL & ");"
 
                     db.ExecuteSql(wSQL)
