@@ -258,4 +258,25 @@ Public Class ClassRuleTests
         Assert.Equal(8D, CDec(TestDb.Value("SELECT JB001501 FROM JB04002 WHERE TCD = 65")))
     End Sub
 
+    ''' <summary>ClsSumm.JB53集1（JSUMM の総括報告）：報告対象の保険者の JISY07001 の項目（J1041nn ≠ 0）がワーク JISY07WK に 1 行ずつ写る</summary>
+    <Fact>
+    Public Sub 県計_JB53集1_項目をワークに写す()
+        TestDb.Exec("DELETE FROM JISY07001 WHERE TCD = 36")
+        TestDb.Exec("INSERT INTO 報告マスタ (TCD, HCD, J_ADD) VALUES (36, 101, 1)")
+        TestDb.Exec("INSERT INTO JISY07001 (NENDO, TCD, HCD, DIV, J100201, J104101, J104501) VALUES ('2024/04/01', 36, 101, 0, 'A1', 2, 1)")
+        Dim sm As New TALBETRA.ClsSumm
+        sm.Open()
+        Try
+            sm.gﾈﾝﾄﾞ = 年度
+            sm.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = 36
+            sm.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = 999
+            sm.gdiv = 0
+            sm.JB53集1()
+        Finally
+            sm.Close()
+            TestDb.Exec("DELETE FROM JISY07001 WHERE TCD = 36")
+        End Try
+        Assert.Equal(2D, CDec(TestDb.Value("SELECT J0041 FROM JISY07WK WHERE TCD = 36 AND HCD = 101 AND J0002 = 'A1'")))
+    End Sub
+
 End Class
