@@ -73,12 +73,13 @@ Partial Public Class FPDCLASSjH30
                     ' The comparison row for the same year, prefecture and insurer is the one with
                     ' DIV 54, one above the main query's 53.
                     SQL2 &= " AND t1.DIV=1+53"
+                    If Not READDR1 Is Nothing Then READDR1.Dispose()
                     READDR1 = dbj.ExecuteSql2(SQL2)
                     ' Ten slots are allocated and nine are used, in the same order as the SQL2
                     ' column list.
                     Dim LWT1(9) As String
                     ' A NULL column, or no comparison row at all, leaves its slot as Nothing.
-                    If READDR1.HasRows = True Then
+                    If READDR1.HasRows = True AndAlso READDR1.Read() Then
                         If IsDBNull(READDR1.Item("t1_J0001")) = False Then LWT1(0) = READDR1.Item("t1_J0001")
                         If IsDBNull(READDR1.Item("t1_J0011")) = False Then LWT1(1) = READDR1.Item("t1_J0011")
                         If IsDBNull(READDR1.Item("t1_J0012")) = False Then LWT1(2) = READDR1.Item("t1_J0012")
@@ -96,11 +97,12 @@ Partial Public Class FPDCLASSjH30
                     ' The copayment row is matched on year, prefecture and insurer only, with no
                     ' DIV filter.
                     SQL2 &= " WHERE  t1.NENDO='" & wNendo.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & READDR.Item("tb1_TCD") & " AND t1.HCD=" & READDR.Item("tb1_HCD")
+                    If Not READDR1 Is Nothing Then READDR1.Dispose()
                     READDR1 = dbj.ExecuteSql2(SQL2)
                     ' Seven of the eight slots are used. J4506 and J4507 are not read, which is
                     ' why the output numbering skips 6 and 7.
                     Dim LWT2(7) As String
-                    If READDR1.HasRows = True Then
+                    If READDR1.HasRows = True AndAlso READDR1.Read() Then
                         If IsDBNull(READDR1.Item("t1_J4501")) = False Then LWT2(0) = READDR1.Item("t1_J4501")
                         If IsDBNull(READDR1.Item("t1_J4502")) = False Then LWT2(1) = READDR1.Item("t1_J4502")
                         If IsDBNull(READDR1.Item("t1_J4503")) = False Then LWT2(2) = READDR1.Item("t1_J4503")
@@ -197,6 +199,9 @@ Partial Public Class FPDCLASSjH30
             ''クローズ
             If Not READDR Is Nothing Then
                 READDR.Dispose()
+            End If
+            If Not READDR1 Is Nothing Then
+                READDR1.Dispose()
             End If
         End Try
         DJOY08021FZ08 = True
