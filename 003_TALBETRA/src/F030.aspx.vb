@@ -150,14 +150,17 @@ Partial Public Class FPDCLASSjH30
                                  & " AND t1.TCD=" & rs("tb1_TCD") _
                                  & " AND t1.HCD=" & rs("tb1_HCD")
                     strSQL2 += " AND t1.DIV=00"
+                    If rs2 IsNot Nothing Then
+                        rs2.Dispose()
+                    End If
                     rs2 = dbj.ExecuteSql2(strSQL2)
                     Dim rsvalue(1) As String
                     ' Only the first matching row is used. With no row or a NULL value, rsvalue(0)
-                    ' stays Nothing.
+                    ' stays Nothing and field 136 is written as zero.
                     If rs2.HasRows AndAlso rs2.Read() AndAlso Not IsDBNull(rs2("t1_J1191")) Then
                         rsvalue(0) = rs2("t1_J1191")
                     End If
-                    Dim wURE相手先 As String = rsvalue(0)
+                    Dim wURE相手先 As String = If(rsvalue(0), "0")
 
                     OUTCNT = OUTCNT + 1
                     ' ReDim Preserve can only grow the last dimension, so records are kept along
@@ -277,6 +280,9 @@ Partial Public Class FPDCLASSjH30
             ' the method name.
             Throw New Exception("DJOY060311 " + ex.Message, ex)
         Finally
+            If rs2 IsNot Nothing Then
+                rs2.Dispose()
+            End If
             If rs IsNot Nothing Then
                 rs.Dispose()
             End If
