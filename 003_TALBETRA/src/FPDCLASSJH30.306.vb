@@ -65,13 +65,14 @@ Partial Public Class FPDCLASSjH30
         ' The sort uses tb1.HCD, so records follow the current code even when OLDHCD is printed.
         wKeySQL += " ORDER BY TCD ASC , HCD ASC "
         r = False
+        ' OUTCNT counts only this call's records. The Finally block depends on this count.
+        Me.OUTCNT = 0
+        Dim sw As System.IO.StreamWriter = Nothing
         Try
             ' Code page 932 is Shift-JIS. The False argument overwrites any existing file instead
             ' of appending.
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
-            Dim sw As System.IO.StreamWriter = New System.IO.StreamWriter(gPATH, False, enc)
-            ' OUTCNT counts only this call's records. The Finally block depends on this count.
-            Me.OUTCNT = 0
+            sw = New System.IO.StreamWriter(gPATH, False, enc)
 
             rs = dbj.ExecuteSql2(wKeySQL)
 
@@ -142,17 +143,22 @@ Partial Public Class FPDCLASSjH30
                 Loop
             End If
             sw.Close()
+            r = True
         Catch ex As Exception
             ' The method name is prefixed to the message, and the original exception is kept as
             ' the inner exception.
             Throw New Exception("DJOY0102 " & ex.Message, ex)
         Finally
-            ' This runs even when an exception is thrown. A run that wrote no record deletes the
-            ' file, so a missing file means nothing matched. Otherwise this call's count is added
-            ' to JISCNT, which this method never resets and which therefore totals across calls.
-            If Me.OUTCNT = 0 And System.IO.File.Exists(gPATH) Then
+            ' This runs even when an exception is thrown. A run that wrote no record, or that
+            ' failed, deletes the file, so a missing file means nothing matched or the run failed.
+            ' Otherwise this call's count is added to JISCNT, which this method never resets and
+            ' which therefore totals across calls.
+            If (Not (sw Is Nothing)) Then
+                sw.Close()
+            End If
+            If (Me.OUTCNT = 0 Or r = False) And System.IO.File.Exists(gPATH) Then
                 System.IO.File.Delete(gPATH)
-            Else
+            ElseIf r Then
                 Me.JISCNT += Me.OUTCNT
             End If
 
