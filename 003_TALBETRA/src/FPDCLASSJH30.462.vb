@@ -158,17 +158,19 @@ Partial Public Class FPDCLASSjH30
                     strKensaku2 = strKensaku2 & " AND t1.DIV=01+46 AND t2.DIV=02+46 AND t3.DIV=03+46 AND t4.DIV=04+46 AND t5.DIV=05+46 AND t6.DIV=06+46"
 
                     '帳票データ取得
+                    If Jr_2 IsNot Nothing Then Jr_2.Dispose()
                     Jr_2 = dbj.ExecuteSql2(strKensaku2)
 
                     ' Slot index is line × 9 + column. Lines t1 to t6 are 0 to 5. Columns J0001,
                     ' J0011 to J0015 and J0017 to J0019 are 0 to 8. So t3_J0013 lands in 2 × 9 + 3
                     ' = 21. Slot 54 is never filled.
                     Dim stVal(54) As String
-                    ' If the join returns no row, or a column is NULL, the matching slot stays
-                    ' Nothing. CDbl(Nothing) is 0, so the sign test below passes.
-                    ' Decimal.Parse(Nothing) then throws, and the whole export stops through the
-                    ' Catch.
-                    If Jr_2.HasRows Then
+                    For k As Integer = 0 To 53
+                        If k Mod 9 <> 0 Then stVal(k) = "0"
+                    Next
+                    ' If the join returns no row, or a column is NULL, an amount slot keeps "0"
+                    ' and is written as zero. A row-number slot stays Nothing.
+                    If Jr_2.Read Then
 
                         If Not IsDBNull(Jr_2("t1_J0001")) Then stVal(0) = Jr_2("t1_J0001")
                         If Not IsDBNull(Jr_2("t1_J0011")) Then stVal(1) = Jr_2("t1_J0011")
@@ -405,8 +407,9 @@ Partial Public Class FPDCLASSjH30
             ' Prefixes the function name and keeps the original exception as InnerException.
             Throw New Exception("DJOY07013F10 " & e.Message, e)
         Finally
-            ' Jr_1 is disposed on both the normal and the exception path.
+            ' Jr_1 and Jr_2 are disposed on both the normal and the exception path.
             If Jr_1 IsNot Nothing Then Jr_1.Dispose()
+            If Jr_2 IsNot Nothing Then Jr_2.Dispose()
         End Try
 
         ' The Catch always rethrows, so the function either returns True or throws. False is never
