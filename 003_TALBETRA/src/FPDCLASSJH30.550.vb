@@ -178,13 +178,14 @@ Partial Public Class FPDCLASSjH30
         SQL = SQL & " ORDER BY TCD ASC , HCD ASC "
 
         DJOY07023 = False
+        Dim wf As System.IO.StreamWriter = Nothing
 
         Try
             ' Code page 932 is Shift-JIS. Every character written is an ASCII digit, sign or
             ' space, so each is one byte, and the character widths below equal the byte widths.
             Dim enc As Encoding = Encoding.GetEncoding(932)
             ' Append is False, so an existing file at gPATH is overwritten, not extended.
-            Dim wf As New System.IO.StreamWriter(gPATH, False, enc)
+            wf = New System.IO.StreamWriter(gPATH, False, enc)
             ' OUTCNT counts database rows, not text lines, and the Finally block decides on it
             ' whether to keep the file.
             OUTCNT = 0
@@ -554,6 +555,9 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY07023 " & ex.Message, ex)
         Finally
             'DB close
+            If Not wf Is Nothing Then
+                wf.Dispose()
+            End If
 
             If OUTCNT = 0 And File.Exists(gPATH) = True Then
                 ' Runs on the error path too. A failure before the first row was finished removes
