@@ -79,12 +79,13 @@ Partial Public Class FPDCLASSjH30
                     ' a string.
                     MEISAISTR_MEN = MEISAISTR_MEN & " WHERE  t1.NENDO='" & NENDOX.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & dw0("tb1_TCD") & " AND t1.HCD=" & dw0("tb1_HCD")
                     MEISAISTR_MEN = MEISAISTR_MEN & " AND t1.DIV=1+26"
+                    If dw1 IsNot Nothing Then dw1.Dispose()
                     dw1 = dbj.ExecuteSql2(MEISAISTR_MEN)
                     ' Index 9 is never filled. An entry stays Nothing when its column is DBNull or
                     ' when the query returns no row.
                     Dim s3(9) As String
                     Dim intIDIX As Integer = 0
-                    If dw1.HasRows = True Then
+                    If dw1.HasRows = True AndAlso dw1.Read() Then
                         If IsDBNull(dw1("t1_J0001")) = False Then
                             s3(intIDIX) = dw1("t1_J0001")
                         End If
@@ -125,12 +126,13 @@ Partial Public Class FPDCLASSjH30
                     MEISAISTR_MEN = MEISAISTR_MEN & "SELECT t1.J3501 As t1_J3501,t1.J3502 As t1_J3502,t1.J3503 As t1_J3503,t1.J3504 As t1_J3504,t1.J3505 As t1_J3505,t1.J3508 As t1_J3508,t1.J3509 As t1_J3509"
                     MEISAISTR_MEN = MEISAISTR_MEN & " FROM JISY08F112 As t1"
                     MEISAISTR_MEN = MEISAISTR_MEN & " WHERE  t1.NENDO='" & NENDOX.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & dw0("tb1_TCD") & " AND t1.HCD=" & dw0("tb1_HCD")
+                    If dw1 IsNot Nothing Then dw1.Dispose()
                     dw1 = dbj.ExecuteSql2(MEISAISTR_MEN)
                     ' Index 7 is never filled. Entries stay Nothing under the same conditions as
                     ' s3.
                     Dim s7(7) As String
                     intIDIX = 0
-                    If dw1.HasRows = True Then
+                    If dw1.HasRows = True AndAlso dw1.Read() Then
                         If IsDBNull(dw1("t1_J3501")) = False Then
                             s7(intIDIX) = dw1("t1_J3501")
                         End If
@@ -248,7 +250,8 @@ Partial Public Class FPDCLASSjH30
             ' kept as the inner one. So callers either get True or an exception, and never False.
             Throw New Exception("DJOY07032F06 " & ex.Message, ex)
         Finally
-            ' Only the outer reader is disposed here.
+            ' The outer reader and the last inner reader are disposed here.
+            If dw1 IsNot Nothing Then dw1.Dispose()
             If dw0 IsNot Nothing Then dw0.Dispose()
         End Try
         DJOY07032F06 = True
