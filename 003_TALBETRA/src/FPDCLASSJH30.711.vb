@@ -174,6 +174,7 @@ Partial Public Class FPDCLASSjH30
                         " AND t5.DIV=05+19" & _
                         " AND t6.DIV=06+19"
 
+                    If Not jisyReader Is Nothing Then jisyReader.Dispose()
                     jisyReader = dbj.ExecuteSql2(strSQL02)
 
                     ' jsi(54) holds 55 slots, and slot 54 is never filled. Type k (t1 to t6) uses
@@ -181,7 +182,7 @@ Partial Public Class FPDCLASSjH30
                     ' J0014, J0015, J0017, J0018, J0019. For example, t3_J0013 lands in 9*2+3 =
                     ' 21.
                     Dim jsi(54) As String
-                    If jisyReader.HasRows = True Then
+                    If jisyReader.HasRows = True AndAlso jisyReader.Read() Then
                         '種類別
                         '定員
                         If IsDBNull(jisyReader("t1_J0001")) = False Then jsi(0) = jisyReader("t1_J0001")
@@ -609,6 +610,7 @@ Partial Public Class FPDCLASSjH30
             ' InnerException.
             Throw New Exception("DJOY07046F05 " & ex.Message, ex)
         Finally
+            If Not jisyReader Is Nothing Then jisyReader.Dispose()
             If Not jis01 Is Nothing Then jis01.Dispose()
         End Try
         DJOY07046F05 = True
