@@ -243,6 +243,8 @@ Partial Public Class FPDCLASSjH30
                         If Not IsDBNull(objReader2("t6_J0018")) Then tmp(52) = objReader2("t6_J0018")
                         If Not IsDBNull(objReader2("t6_J0019")) Then tmp(53) = objReader2("t6_J0019")
                     End If
+                    objReader2.Dispose()
+                    objReader2 = Nothing
 
                     Dim pj0001 As String = tmp(0)
                     Dim t2j0001 As String = tmp(9)
@@ -448,6 +450,9 @@ Partial Public Class FPDCLASSjH30
             ' any exception leaves the method.
             If Not objReader Is Nothing Then
                 objReader.Dispose()
+            End If
+            If Not objReader2 Is Nothing Then
+                objReader2.Dispose()
             End If
 
         End Try
