@@ -424,10 +424,12 @@ Partial Public Class ClsTenki
                 ret = ""
             End If
 
-            dbrObj.Dispose()
-
         Catch ex As Exception
             Throw New Exception("Refer " & ex.Message, ex)
+        Finally
+            If dbrObj IsNot Nothing Then
+                dbrObj.Dispose()
+            End If
         End Try
 
         Return ret
