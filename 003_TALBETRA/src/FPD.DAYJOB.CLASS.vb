@@ -77,8 +77,7 @@ Partial Public Class FPDCLASSjH30
                     ' quoted into the SQL.
                     Dim J0012 As String = If(ZSDATE.Trim = "" Or ZSDATE.Trim = "000000", "", DateTime.Parse((F0021DATE.Substring(0, 4) & "/" & F0021DATE.Substring(4, 2) & "/" & F0021DATE.Substring(6, 2))))
 
-                    ' Column 9 needs at least six characters, and a shorter value ends the run.
-                    Dim ZKDATE As String = JISYFDW2(9, i).Substring(0, 6)
+                    Dim ZKDATE As String = If(Len(JISYFDW2(9, i)) >= 6, JISYFDW2(9, i).Substring(0, 6), "")
                     Dim F0032DATE As String = ""
                     If ZKDATE <> "" Then
                         If Val(ZKDATE.Substring(0, 2)) >= 20 Then

@@ -65,11 +65,10 @@ Partial Public Class FPDCLASSjH30
                     Dim wCHKKEY As String = Date.Parse(w年度).ToString("yyyy") & "000000" & wﾄﾄﾞｳﾌｹﾝ & JISYFDW2(2, i) & Integer.Parse(w全年度).ToString("00")
 
 
-                    ' Fields 9 and 14 must hold at least six characters. Substring(0, 6) throws on
-                    ' shorter text or on Nothing, and the Catch then ends the whole run. Only
-                    ' those first six characters are used: a two-digit prefix followed by four
+                    ' Fields 9 and 14 shorter than six characters, or Nothing, count as blank.
+                    ' Only the first six characters are used: a two-digit prefix followed by four
                     ' digits that become the month and day.
-                    Dim wbuff0012 As String = JISYFDW2(9, i).Substring(0, 6)                    '追加年月日
+                    Dim wbuff0012 As String = If(Len(JISYFDW2(9, i)) >= 6, JISYFDW2(9, i).Substring(0, 6), "")                    '追加年月日
                     If wbuff0012 <> "" Then
                         ' The two-digit prefix picks the offset. A prefix of 20 or above uses
                         ' 和暦西暦変換変数. Anything lower, including text that Val reads as 0, uses
@@ -90,7 +89,7 @@ Partial Public Class FPDCLASSjH30
                     ' becomes culture short date text before it is quoted into the SQL.
                     Dim wSQL0012s As String = If(wbuff0012.Trim = "" Or wbuff0012.Trim = "000000", "", Date.Parse(wSQL0012.Substring(0, 4) & "/" & wSQL0012.Substring(4, 2) & "/" & wSQL0012.Substring(6, 2)))
                     ' The same rules as 36 to 45 apply to field 14.
-                    Dim wbuff0021 As String = JISYFDW2(14, i).Substring(0, 6)                    '有効年月日
+                    Dim wbuff0021 As String = If(Len(JISYFDW2(14, i)) >= 6, JISYFDW2(14, i).Substring(0, 6), "")                    '有効年月日
                     If wbuff0021 <> "" Then
                         If Val(wbuff0021.Substring(0, 2)) >= 20 Then
                             w和暦 = w和暦西暦変換変数

@@ -53,7 +53,7 @@ Partial Public Class FPDCLASSjH30
                              JISYFDW2(2, i) &
                              Integer.Parse(wDiv).ToString("00")
 
-                    w助成決定日付Ｐ = JISYFDW2(9, i).Substring(0, 6)
+                    w助成決定日付Ｐ = If(Len(JISYFDW2(9, i)) >= 6, JISYFDW2(9, i).Substring(0, 6), "")
                     If w助成決定日付Ｐ <> "" Then
                         If Val(w助成決定日付Ｐ.Substring(0, 2)) >= 20 Then
                             w年度年初 = w和暦西暦変換変数
@@ -69,7 +69,7 @@ Partial Public Class FPDCLASSjH30
                     w対象交付決定年月日Ｐ = If(w助成決定日付Ｐ.Trim = "" Or w助成決定日付Ｐ.Trim = "000000", "",
                                              Date.Parse(w対象交付決定日付Ｐ.Substring(0, 4) & "/" & w対象交付決定日付Ｐ.Substring(4, 2) & "/" & w対象交付決定日付Ｐ.Substring(6, 2)))
 
-                    w助成決定額Ｐ = JISYFDW2(18, i).Substring(0, 6)
+                    w助成決定額Ｐ = If(Len(JISYFDW2(18, i)) >= 6, JISYFDW2(18, i).Substring(0, 6), "")
                     If w助成決定額Ｐ <> "" Then
                         If Val(w助成決定額Ｐ.Substring(0, 2)) >= 20 Then
                             w年度年初 = w和暦西暦変換変数
