@@ -385,13 +385,11 @@ Partial Public Class FPDCLASSjcsv
         strSql += ",tb4.J401809 As tb4_J401809"
         strSql += ",tb4.J401909 As tb4_J401909"
 
-        ' The joins match on HCD alone, not on NENDO or TCD. A tb1 row is written once for every
-        ' combination of tb2, tb3 and tb4 rows sharing its HCD, and is dropped when any one of
-        ' those tables has no row for that HCD.
+        ' Rows are matched on HCD, NENDO and TCD.
         strSql += " from JISYFINP1 As tb1 "
-        strSql += " inner join JISYFINP2 As tb2 On tb1.HCD =  tb2.HCD"
-        strSql += " inner join JISYFINP3 As tb3 On tb1.HCD =  tb3.HCD"
-        strSql += " inner join JISYFINP4 As tb4 On tb1.HCD =  tb4.HCD"
+        strSql += " inner join JISYFINP2 As tb2 On tb1.HCD =  tb2.HCD AND tb1.NENDO = tb2.NENDO AND tb1.TCD = tb2.TCD"
+        strSql += " inner join JISYFINP3 As tb3 On tb1.HCD =  tb3.HCD AND tb1.NENDO = tb3.NENDO AND tb1.TCD = tb3.TCD"
+        strSql += " inner join JISYFINP4 As tb4 On tb1.HCD =  tb4.HCD AND tb1.NENDO = tb4.NENDO AND tb1.TCD = tb4.TCD"
 
         ' Output rows come sorted by tb1 year, then by insurer code within each year.
         strSql += " ORDER BY tb1.NENDO ASC , tb1.HCD ASC "

@@ -371,12 +371,11 @@ Partial Public Class FPDCLASSjcsv
         SSQL = SSQL & ",tb4.J401809 As tb4_J401809"
         SSQL = SSQL & ",tb4.J401909 As tb4_J401909"
         SSQL = SSQL & " from JISYFINP1 As tb1 "
-        ' Rows are matched on HCD alone. An HCD missing from any of the four tables drops out of
-        ' the export. If one table holds several rows for an HCD, one output row is produced for
-        ' each combination.
-        SSQL = SSQL & " inner join JISYFINP2 As tb2 On tb1.HCD =  tb2.HCD"
-        SSQL = SSQL & " inner join JISYFINP3 As tb3 On tb1.HCD =  tb3.HCD"
-        SSQL = SSQL & " inner join JISYFINP4 As tb4 On tb1.HCD =  tb4.HCD"
+        ' Rows are matched on HCD, NENDO and TCD. An HCD missing from any of the four tables drops
+        ' out of the export.
+        SSQL = SSQL & " inner join JISYFINP2 As tb2 On tb1.HCD =  tb2.HCD AND tb1.NENDO = tb2.NENDO AND tb1.TCD = tb2.TCD"
+        SSQL = SSQL & " inner join JISYFINP3 As tb3 On tb1.HCD =  tb3.HCD AND tb1.NENDO = tb3.NENDO AND tb1.TCD = tb3.TCD"
+        SSQL = SSQL & " inner join JISYFINP4 As tb4 On tb1.HCD =  tb4.HCD AND tb1.NENDO = tb4.NENDO AND tb1.TCD = tb4.TCD"
         ' Output rows come out in NENDO order, then HCD order within each year.
         SSQL = SSQL & " ORDER BY tb1.NENDO ASC , tb1.HCD ASC "
 

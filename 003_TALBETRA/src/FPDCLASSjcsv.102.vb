@@ -315,13 +315,12 @@ Partial Public Class FPDCLASSjcsv
         cSQL &= ",tb4.J401807 As tb4_J401807"
         cSQL &= ",tb4.J401907 As tb4_J401907"
 
-        ' The joins match on HCD only, so NENDO and TCD always come from tb1. An HCD missing from
-        ' any of the four tables produces no output line. Each matching combination of rows across
-        ' the tables becomes its own line.
+        ' Rows are matched on HCD, NENDO and TCD. An HCD missing from any of the four tables
+        ' produces no output line.
         cSQL &= " from JISYFINP1 As tb1 "
-        cSQL &= " inner join JISYFINP2 As tb2 On tb1.HCD =  tb2.HCD"
-        cSQL &= " inner join JISYFINP3 As tb3 On tb1.HCD =  tb3.HCD"
-        cSQL &= " inner join JISYFINP4 As tb4 On tb1.HCD =  tb4.HCD"
+        cSQL &= " inner join JISYFINP2 As tb2 On tb1.HCD =  tb2.HCD AND tb1.NENDO = tb2.NENDO AND tb1.TCD = tb2.TCD"
+        cSQL &= " inner join JISYFINP3 As tb3 On tb1.HCD =  tb3.HCD AND tb1.NENDO = tb3.NENDO AND tb1.TCD = tb3.TCD"
+        cSQL &= " inner join JISYFINP4 As tb4 On tb1.HCD =  tb4.HCD AND tb1.NENDO = tb4.NENDO AND tb1.TCD = tb4.TCD"
 
         ' Output lines come out sorted by year, then insurer code.
         cSQL &= " ORDER BY tb1.NENDO ASC , tb1.HCD ASC "

@@ -303,13 +303,11 @@ Partial Public Class FPDCLASSjcsv
         ' builder.
         strSQL &= " from JISYFINP1 As tb1 "
 
-        ' The joins match on HCD alone, and NENDO and TCD are not part of the join condition.
-        ' Because these are inner joins, an HCD missing from any of JISYFINP2 to JISYFINP4
-        ' produces no output row. Every tb2, tb3 or tb4 row with the same HCD pairs with each tb1
-        ' row of that HCD.
-        strSQL &= " inner join JISYFINP2 As tb2 On tb1.HCD =  tb2.HCD"
-        strSQL &= " inner join JISYFINP3 As tb3 On tb1.HCD =  tb3.HCD"
-        strSQL &= " inner join JISYFINP4 As tb4 On tb1.HCD =  tb4.HCD"
+        ' Rows are matched on HCD, NENDO and TCD. Because these are inner joins, an HCD missing from
+        ' any of JISYFINP2 to JISYFINP4 produces no output row.
+        strSQL &= " inner join JISYFINP2 As tb2 On tb1.HCD =  tb2.HCD AND tb1.NENDO = tb2.NENDO AND tb1.TCD = tb2.TCD"
+        strSQL &= " inner join JISYFINP3 As tb3 On tb1.HCD =  tb3.HCD AND tb1.NENDO = tb3.NENDO AND tb1.TCD = tb3.TCD"
+        strSQL &= " inner join JISYFINP4 As tb4 On tb1.HCD =  tb4.HCD AND tb1.NENDO = tb4.NENDO AND tb1.TCD = tb4.TCD"
 
         ' Rows come out grouped by year, then by insurer code within each year.
         strSQL &= " ORDER BY tb1.NENDO ASC , tb1.HCD ASC "

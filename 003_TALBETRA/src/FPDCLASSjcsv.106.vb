@@ -315,11 +315,10 @@ Partial Public Class FPDCLASSjcsv
 
         'From
         mySelectQuery += " from JISYFINP1 As tb1 "
-        ' The inner joins match on HCD alone. An HCD that is missing from any of the four tables
-        ' produces no line, and each extra HCD match in tb2 to tb4 adds another line.
-        mySelectQuery += " inner join JISYFINP2 As tb2 On tb1.HCD =  tb2.HCD"
-        mySelectQuery += " inner join JISYFINP3 As tb3 On tb1.HCD =  tb3.HCD"
-        mySelectQuery += " inner join JISYFINP4 As tb4 On tb1.HCD =  tb4.HCD"
+        ' Rows are matched on HCD, NENDO and TCD.
+        mySelectQuery += " inner join JISYFINP2 As tb2 On tb1.HCD =  tb2.HCD AND tb1.NENDO = tb2.NENDO AND tb1.TCD = tb2.TCD"
+        mySelectQuery += " inner join JISYFINP3 As tb3 On tb1.HCD =  tb3.HCD AND tb1.NENDO = tb3.NENDO AND tb1.TCD = tb3.TCD"
+        mySelectQuery += " inner join JISYFINP4 As tb4 On tb1.HCD =  tb4.HCD AND tb1.NENDO = tb4.NENDO AND tb1.TCD = tb4.TCD"
 
         'order
         mySelectQuery += " ORDER BY tb1.NENDO ASC , tb1.HCD ASC "

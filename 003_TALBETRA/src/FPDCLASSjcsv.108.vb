@@ -305,12 +305,11 @@ Partial Public Class FPDCLASSjcsv
         ' exported, ordered by NENDO and then HCD.
         strSQL &= " from JISYFINP1 As tb1 "
 
-        ' Tables are matched on HCD alone, not on NENDO or TCD. An HCD missing from any of the
-        ' four tables is left out of the file. Several rows for one HCD in a table produce one
-        ' output line per combination.
-        strSQL &= " inner join JISYFINP2 As tb2 On tb1.HCD =  tb2.HCD"
-        strSQL &= " inner join JISYFINP3 As tb3 On tb1.HCD =  tb3.HCD"
-        strSQL &= " inner join JISYFINP4 As tb4 On tb1.HCD =  tb4.HCD"
+        ' Rows are matched on HCD, NENDO and TCD. An HCD missing from any of the four tables is left
+        ' out of the file.
+        strSQL &= " inner join JISYFINP2 As tb2 On tb1.HCD =  tb2.HCD AND tb1.NENDO = tb2.NENDO AND tb1.TCD = tb2.TCD"
+        strSQL &= " inner join JISYFINP3 As tb3 On tb1.HCD =  tb3.HCD AND tb1.NENDO = tb3.NENDO AND tb1.TCD = tb3.TCD"
+        strSQL &= " inner join JISYFINP4 As tb4 On tb1.HCD =  tb4.HCD AND tb1.NENDO = tb4.NENDO AND tb1.TCD = tb4.TCD"
 
         '並び順
         strSQL &= " ORDER BY tb1.NENDO ASC , tb1.HCD ASC "

@@ -383,13 +383,12 @@ Partial Public Class FPDCLASSjcsv
         mySQLw = mySQLw & ",tb4.J401809 As tb4_J401809"
         mySQLw = mySQLw & ",tb4.J401909 As tb4_J401909"
 
-        ' All three joins are inner joins on HCD alone. An HCD absent from any of JISYFINP2,
-        ' JISYFINP3 or JISYFINP4 produces no line at all. NENDO and TCD take no part in matching
-        ' the tables.
+        ' Rows are matched on HCD, NENDO and TCD. An HCD absent from any of JISYFINP2, JISYFINP3 or
+        ' JISYFINP4 produces no line at all.
         mySQLw = mySQLw & " from JISYFINP1 As tb1 "
-        mySQLw = mySQLw & " inner join JISYFINP2 As tb2 On tb1.HCD =  tb2.HCD"
-        mySQLw = mySQLw & " inner join JISYFINP3 As tb3 On tb1.HCD =  tb3.HCD"
-        mySQLw = mySQLw & " inner join JISYFINP4 As tb4 On tb1.HCD =  tb4.HCD"
+        mySQLw = mySQLw & " inner join JISYFINP2 As tb2 On tb1.HCD =  tb2.HCD AND tb1.NENDO = tb2.NENDO AND tb1.TCD = tb2.TCD"
+        mySQLw = mySQLw & " inner join JISYFINP3 As tb3 On tb1.HCD =  tb3.HCD AND tb1.NENDO = tb3.NENDO AND tb1.TCD = tb3.TCD"
+        mySQLw = mySQLw & " inner join JISYFINP4 As tb4 On tb1.HCD =  tb4.HCD AND tb1.NENDO = tb4.NENDO AND tb1.TCD = tb4.TCD"
         ' Lines come out ordered by tb1 NENDO and then HCD, both ascending.
         mySQLw = mySQLw & " ORDER BY tb1.NENDO ASC , tb1.HCD ASC "
 
@@ -1063,7 +1062,7 @@ Partial Public Class FPDCLASSjcsv
                     mySWK = mySWK & "," & dbWK1("tb2_J201909") 'J201909
 
                     ' The section 3-2 lookups use the tb1 keys, the same ones used for J0151 and
-                    ' section 2-2. tb2 is joined on HCD only and adds no key of its own.
+                    ' section 2-2. tb2 is joined on the same keys and adds no key of its own.
                     mySWK = mySWK & "," & CStr(Refer2("JISY08KF722", "J2501", "NENDO='" & dbWK1("tb1_NENDO") & "' AND " & "TCD" & "=" & dbWK1("tb1_TCD") & " AND " & "HCD" & "=" & dbWK1("tb1_HCD") & " AND " & "KBN" & "=" & "'" & myKBN & "'")) 'J2501
                     mySWK = mySWK & "," & CStr(Refer2("JISY08KF722", "J2502", "NENDO='" & dbWK1("tb1_NENDO") & "' AND " & "TCD" & "=" & dbWK1("tb1_TCD") & " AND " & "HCD" & "=" & dbWK1("tb1_HCD") & " AND " & "KBN" & "=" & "'" & myKBN & "'")) 'J2502
                     mySWK = mySWK & "," & CStr(Refer2("JISY08KF722", "J2503", "NENDO='" & dbWK1("tb1_NENDO") & "' AND " & "TCD" & "=" & dbWK1("tb1_TCD") & " AND " & "HCD" & "=" & dbWK1("tb1_HCD") & " AND " & "KBN" & "=" & "'" & myKBN & "'")) 'J2503

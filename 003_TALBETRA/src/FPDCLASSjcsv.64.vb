@@ -374,13 +374,12 @@ Partial Public Class FPDCLASSjcsv
         SQLSTR &= ",tb4.J401709 As tb4_J401709"
         SQLSTR &= ",tb4.J401809 As tb4_J401809"
         SQLSTR &= ",tb4.J401909 As tb4_J401909"
-        ' The joins match on HCD alone, not on NENDO or TCD. Each tb1 row pairs with every tb2,
-        ' tb3 and tb4 row that has the same HCD, so one tb1 row can yield several CSV lines. An
-        ' HCD absent from any one of the four tables yields no CSV line at all.
+        ' Rows are matched on HCD, NENDO and TCD. An HCD absent from any one of the four tables
+        ' yields no CSV line at all.
         SQLSTR &= " from JISYFINP1 As tb1 "
-        SQLSTR &= " inner join JISYFINP2 As tb2 On tb1.HCD =  tb2.HCD"
-        SQLSTR &= " inner join JISYFINP3 As tb3 On tb1.HCD =  tb3.HCD"
-        SQLSTR &= " inner join JISYFINP4 As tb4 On tb1.HCD =  tb4.HCD"
+        SQLSTR &= " inner join JISYFINP2 As tb2 On tb1.HCD =  tb2.HCD AND tb1.NENDO = tb2.NENDO AND tb1.TCD = tb2.TCD"
+        SQLSTR &= " inner join JISYFINP3 As tb3 On tb1.HCD =  tb3.HCD AND tb1.NENDO = tb3.NENDO AND tb1.TCD = tb3.TCD"
+        SQLSTR &= " inner join JISYFINP4 As tb4 On tb1.HCD =  tb4.HCD AND tb1.NENDO = tb4.NENDO AND tb1.TCD = tb4.TCD"
         ' Output order is year first, then insurer number, both ascending.
         SQLSTR &= " ORDER BY tb1.NENDO ASC , tb1.HCD ASC "
 

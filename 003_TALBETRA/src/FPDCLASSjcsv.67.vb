@@ -371,13 +371,13 @@ Partial Public Class FPDCLASSjcsv
         strSQL += ",tb4.J401809 As tb4_J401809"
         strSQL += ",tb4.J401909 As tb4_J401909"
 
-        ' Only insurers whose HCD appears in all four tables are exported, because all joins are
-        ' inner. TCD and NENDO are taken from tb1 only. tb2 to tb4 are matched on HCD alone. The
-        ' query has no WHERE clause, so every joined row is written.
+        ' Rows are matched on HCD, NENDO and TCD. Only insurers whose HCD appears in all four tables
+        ' are exported, because all joins are inner. The query has no WHERE clause, so every joined
+        ' row is written.
         strSQL += " from JISYFINP1 As tb1 "
-        strSQL += " inner join JISYFINP2 As tb2 On tb1.HCD =  tb2.HCD"
-        strSQL += " inner join JISYFINP3 As tb3 On tb1.HCD =  tb3.HCD"
-        strSQL += " inner join JISYFINP4 As tb4 On tb1.HCD =  tb4.HCD"
+        strSQL += " inner join JISYFINP2 As tb2 On tb1.HCD =  tb2.HCD AND tb1.NENDO = tb2.NENDO AND tb1.TCD = tb2.TCD"
+        strSQL += " inner join JISYFINP3 As tb3 On tb1.HCD =  tb3.HCD AND tb1.NENDO = tb3.NENDO AND tb1.TCD = tb3.TCD"
+        strSQL += " inner join JISYFINP4 As tb4 On tb1.HCD =  tb4.HCD AND tb1.NENDO = tb4.NENDO AND tb1.TCD = tb4.TCD"
         ' Output is sorted by year, then insurer code. Within one year and insurer, the joins
         ' decide how many rows appear.
         strSQL += " ORDER BY tb1.NENDO ASC , tb1.HCD ASC "

@@ -371,12 +371,11 @@ Partial Public Class FPDCLASSjcsv
         sCMD &= ",tb4.J401909 As tb4_J401909"
 
         sCMD &= " from JISYFINP1 As tb1 "
-        ' Rows are matched on HCD alone. An insurer appears only when its HCD is present in all
-        ' four tables. Only tb1's NENDO and TCD are selected, so they are the only year and TCD
-        ' used for the output and for every lookup key.
-        sCMD &= " inner join JISYFINP2 As tb2 On tb1.HCD =  tb2.HCD"
-        sCMD &= " inner join JISYFINP3 As tb3 On tb1.HCD =  tb3.HCD"
-        sCMD &= " inner join JISYFINP4 As tb4 On tb1.HCD =  tb4.HCD"
+        ' Rows are matched on HCD, NENDO and TCD. An insurer appears only when its HCD is present in
+        ' all four tables.
+        sCMD &= " inner join JISYFINP2 As tb2 On tb1.HCD =  tb2.HCD AND tb1.NENDO = tb2.NENDO AND tb1.TCD = tb2.TCD"
+        sCMD &= " inner join JISYFINP3 As tb3 On tb1.HCD =  tb3.HCD AND tb1.NENDO = tb3.NENDO AND tb1.TCD = tb3.TCD"
+        sCMD &= " inner join JISYFINP4 As tb4 On tb1.HCD =  tb4.HCD AND tb1.NENDO = tb4.NENDO AND tb1.TCD = tb4.TCD"
 
         ' Rows are ordered by year and then by the insurer number as stored in tb1, not by the
         ' zero-padded form that is written out.

@@ -373,14 +373,11 @@ Partial Public Class FPDCLASSjcsv
         mySQL &= ",tb4.J401909 As tb4_J401909"
 
 
-        ' The joins match on HCD alone, not on year or TCD. A tb1 row therefore appears once for
-        ' every combination of tb2, tb3 and tb4 rows with the same HCD, and an HCD missing from
-        ' any of the four tables gives no row at all. For example, if each table holds three years
-        ' for one HCD, that HCD yields 3 × 3 × 3 × 3 = 81 output rows.
+        ' Rows are matched on HCD, NENDO and TCD.
         mySQL &= " from JISYFINP1 As tb1 "
-        mySQL &= " inner join JISYFINP2 As tb2 On tb1.HCD =  tb2.HCD"
-        mySQL &= " inner join JISYFINP3 As tb3 On tb1.HCD =  tb3.HCD"
-        mySQL &= " inner join JISYFINP4 As tb4 On tb1.HCD =  tb4.HCD"
+        mySQL &= " inner join JISYFINP2 As tb2 On tb1.HCD =  tb2.HCD AND tb1.NENDO = tb2.NENDO AND tb1.TCD = tb2.TCD"
+        mySQL &= " inner join JISYFINP3 As tb3 On tb1.HCD =  tb3.HCD AND tb1.NENDO = tb3.NENDO AND tb1.TCD = tb3.TCD"
+        mySQL &= " inner join JISYFINP4 As tb4 On tb1.HCD =  tb4.HCD AND tb1.NENDO = tb4.NENDO AND tb1.TCD = tb4.TCD"
 
         ' Output is sorted by year first, then by HCD within each year.
         mySQL &= " ORDER BY tb1.NENDO ASC , tb1.HCD ASC "

@@ -372,13 +372,13 @@ Partial Public Class FPDCLASSjcsv
         sSQL += ",tb4.J401809 As tb4_J401809"
         sSQL += ",tb4.J401909 As tb4_J401909"
 
-        ' Inner joins keep an insurer only when its HCD appears in all four result tables. An
-        ' insurer missing from any one of them produces no row at all. The tables are joined on
-        ' HCD alone.
+        ' Rows are matched on HCD, NENDO and TCD. Inner joins keep an insurer only when its HCD
+        ' appears in all four result tables. An insurer missing from any one of them produces no row
+        ' at all.
         sSQL += " from JISYFINP1 As tb1 "
-        sSQL += " inner join JISYFINP2 As tb2 On tb1.HCD =  tb2.HCD"
-        sSQL += " inner join JISYFINP3 As tb3 On tb1.HCD =  tb3.HCD"
-        sSQL += " inner join JISYFINP4 As tb4 On tb1.HCD =  tb4.HCD"
+        sSQL += " inner join JISYFINP2 As tb2 On tb1.HCD =  tb2.HCD AND tb1.NENDO = tb2.NENDO AND tb1.TCD = tb2.TCD"
+        sSQL += " inner join JISYFINP3 As tb3 On tb1.HCD =  tb3.HCD AND tb1.NENDO = tb3.NENDO AND tb1.TCD = tb3.TCD"
+        sSQL += " inner join JISYFINP4 As tb4 On tb1.HCD =  tb4.HCD AND tb1.NENDO = tb4.NENDO AND tb1.TCD = tb4.TCD"
         ' Rows are written in year order, then insurer number order. The file order depends only
         ' on this clause.
         sSQL += " ORDER BY tb1.NENDO ASC , tb1.HCD ASC "

@@ -392,13 +392,12 @@ Partial Public Class FPDCLASSjcsv
         SqlSTRv = SqlSTRv & ",tb4.J401909 As tb4_J401909"
 
 
-        ' The joins match on HCD alone. Each tb1 row therefore appears once for every mix of tb2,
-        ' tb3 and tb4 rows that share its HCD, whatever their year. An HCD missing from any one of
-        ' the four tables drops out of the output.
+        ' Rows are matched on HCD, NENDO and TCD. An HCD missing from any one of the four tables
+        ' drops out of the output.
         SqlSTRv = SqlSTRv & " from JISYFINP1 As tb1 "
-        SqlSTRv = SqlSTRv & " inner join JISYFINP2 As tb2 On tb1.HCD =  tb2.HCD"
-        SqlSTRv = SqlSTRv & " inner join JISYFINP3 As tb3 On tb1.HCD =  tb3.HCD"
-        SqlSTRv = SqlSTRv & " inner join JISYFINP4 As tb4 On tb1.HCD =  tb4.HCD"
+        SqlSTRv = SqlSTRv & " inner join JISYFINP2 As tb2 On tb1.HCD =  tb2.HCD AND tb1.NENDO = tb2.NENDO AND tb1.TCD = tb2.TCD"
+        SqlSTRv = SqlSTRv & " inner join JISYFINP3 As tb3 On tb1.HCD =  tb3.HCD AND tb1.NENDO = tb3.NENDO AND tb1.TCD = tb3.TCD"
+        SqlSTRv = SqlSTRv & " inner join JISYFINP4 As tb4 On tb1.HCD =  tb4.HCD AND tb1.NENDO = tb4.NENDO AND tb1.TCD = tb4.TCD"
 
         ' With no filter, the file covers every NENDO and HCD in the join. This ORDER BY is the
         ' only thing that fixes the row order in the CSV.

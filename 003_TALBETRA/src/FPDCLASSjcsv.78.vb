@@ -370,12 +370,12 @@ Partial Public Class FPDCLASSjcsv
         strSQL &= ",tb4.J401809 As tb4_J401809"
         strSQL &= ",tb4.J401909 As tb4_J401909"
 
-        ' These are inner joins on HCD only. A row is produced only for an HCD that has rows in
-        ' all four tables. NENDO and TCD are taken from tb1 alone.
+        ' Rows are matched on HCD, NENDO and TCD. A row is produced only for an HCD that has rows in
+        ' all four tables.
         strSQL &= " from JISYFINP1 As tb1 "
-        strSQL &= " inner join JISYFINP2 As tb2 On tb1.HCD =  tb2.HCD"
-        strSQL &= " inner join JISYFINP3 As tb3 On tb1.HCD =  tb3.HCD"
-        strSQL &= " inner join JISYFINP4 As tb4 On tb1.HCD =  tb4.HCD"
+        strSQL &= " inner join JISYFINP2 As tb2 On tb1.HCD =  tb2.HCD AND tb1.NENDO = tb2.NENDO AND tb1.TCD = tb2.TCD"
+        strSQL &= " inner join JISYFINP3 As tb3 On tb1.HCD =  tb3.HCD AND tb1.NENDO = tb3.NENDO AND tb1.TCD = tb3.TCD"
+        strSQL &= " inner join JISYFINP4 As tb4 On tb1.HCD =  tb4.HCD AND tb1.NENDO = tb4.NENDO AND tb1.TCD = tb4.TCD"
 
         ' This sort fixes the file order: by year first, then by insurer code within each year.
         strSQL &= " ORDER BY"

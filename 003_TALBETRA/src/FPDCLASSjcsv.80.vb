@@ -390,13 +390,11 @@ Partial Public Class FPDCLASSjcsv
         'Insert End 2021/11/04
 
         SQL = SQL & " from JISYFINP1 As tb1 "
-        ' tb2, tb3 and tb4 are matched to tb1 on HCD alone, not on NENDO or TCD. If an HCD has
-        ' several rows in one of these tables, it produces one output line per combination. All
-        ' three joins are inner, so an HCD missing from any one table drops out of the file
-        ' entirely.
-        SQL = SQL & " inner join JISYFINP2 As tb2 On tb1.HCD =  tb2.HCD"
-        SQL = SQL & " inner join JISYFINP3 As tb3 On tb1.HCD =  tb3.HCD"
-        SQL = SQL & " inner join JISYFINP4 As tb4 On tb1.HCD =  tb4.HCD"
+        ' Rows are matched on HCD, NENDO and TCD. All three joins are inner, so an HCD missing from
+        ' any one table drops out of the file entirely.
+        SQL = SQL & " inner join JISYFINP2 As tb2 On tb1.HCD =  tb2.HCD AND tb1.NENDO = tb2.NENDO AND tb1.TCD = tb2.TCD"
+        SQL = SQL & " inner join JISYFINP3 As tb3 On tb1.HCD =  tb3.HCD AND tb1.NENDO = tb3.NENDO AND tb1.TCD = tb3.TCD"
+        SQL = SQL & " inner join JISYFINP4 As tb4 On tb1.HCD =  tb4.HCD AND tb1.NENDO = tb4.NENDO AND tb1.TCD = tb4.TCD"
         ' Rows are ordered by NENDO and then HCD. Lines that share both keys, such as those
         ' multiplied by the HCD-only joins, have no defined order among themselves.
         SQL = SQL & " ORDER BY tb1.NENDO ASC , tb1.HCD ASC "

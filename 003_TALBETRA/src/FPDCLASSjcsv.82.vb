@@ -387,11 +387,11 @@ Partial Public Class FPDCLASSjcsv
         ' There is no WHERE clause, so the file covers every NENDO and HCD that survives the
         ' joins, not one year or one insurer.
         SQL += " from JISYFINP1 As tb1 "
-        ' The joins match on HCD alone, and NENDO and TCD come only from tb1. An HCD missing from
-        ' any of the four tables drops out of the export entirely, even when tb1 holds it.
-        SQL += " inner join JISYFINP2 As tb2 On tb1.HCD =  tb2.HCD"
-        SQL += " inner join JISYFINP3 As tb3 On tb1.HCD =  tb3.HCD"
-        SQL += " inner join JISYFINP4 As tb4 On tb1.HCD =  tb4.HCD"
+        ' Rows are matched on HCD, NENDO and TCD. An HCD missing from any of the four tables drops
+        ' out of the export entirely, even when tb1 holds it.
+        SQL += " inner join JISYFINP2 As tb2 On tb1.HCD =  tb2.HCD AND tb1.NENDO = tb2.NENDO AND tb1.TCD = tb2.TCD"
+        SQL += " inner join JISYFINP3 As tb3 On tb1.HCD =  tb3.HCD AND tb1.NENDO = tb3.NENDO AND tb1.TCD = tb3.TCD"
+        SQL += " inner join JISYFINP4 As tb4 On tb1.HCD =  tb4.HCD AND tb1.NENDO = tb4.NENDO AND tb1.TCD = tb4.TCD"
         ' This ORDER BY is the only ordering of the file: NENDO ascending, then HCD ascending.
         SQL += " ORDER BY tb1.NENDO ASC , tb1.HCD ASC "
         rtn = False

@@ -370,11 +370,11 @@ Partial Public Class FPDCLASSjcsv
 		SQL = SQL & ",tb4.J401809 As tb4_J401809"
 		SQL = SQL & ",tb4.J401909 As tb4_J401909"
 		SQL = SQL & " from JISYFINP1 As tb1 "
-		' These are inner joins on HCD alone. An HCD missing from any of JISYFINP2, JISYFINP3 or
-		' JISYFINP4 does not appear in the export. NENDO and TCD are taken only from tb1.
-		SQL = SQL & " inner join JISYFINP2 As tb2 On tb1.HCD =  tb2.HCD"
-		SQL = SQL & " inner join JISYFINP3 As tb3 On tb1.HCD =  tb3.HCD"
-		SQL = SQL & " inner join JISYFINP4 As tb4 On tb1.HCD =  tb4.HCD"
+		' Rows are matched on HCD, NENDO and TCD. An HCD missing from any of JISYFINP2, JISYFINP3 or
+		' JISYFINP4 does not appear in the export.
+		SQL = SQL & " inner join JISYFINP2 As tb2 On tb1.HCD =  tb2.HCD AND tb1.NENDO = tb2.NENDO AND tb1.TCD = tb2.TCD"
+		SQL = SQL & " inner join JISYFINP3 As tb3 On tb1.HCD =  tb3.HCD AND tb1.NENDO = tb3.NENDO AND tb1.TCD = tb3.TCD"
+		SQL = SQL & " inner join JISYFINP4 As tb4 On tb1.HCD =  tb4.HCD AND tb1.NENDO = tb4.NENDO AND tb1.TCD = tb4.TCD"
 		SQL = SQL & " ORDER BY tb1.NENDO ASC , tb1.HCD ASC "
 
 		' This value is never the one returned. Every failure leaves by an exception, so a caller

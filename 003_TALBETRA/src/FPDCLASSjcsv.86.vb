@@ -394,12 +394,10 @@ Partial Public Class FPDCLASSjcsv
         ' All four tables are inner joined, so an HCD missing from any one of them produces no
         ' line in the file.
         strSQL += " from JISYFINP1 As tb1 "
-        ' The join matches on HCD alone; NENDO and TCD take no part in it. An HCD with several
-        ' rows in one table is therefore paired with every row of that HCD in the others, giving
-        ' one output line per combination.
-        strSQL += " inner join JISYFINP2 As tb2 On tb1.HCD =  tb2.HCD"
-        strSQL += " inner join JISYFINP3 As tb3 On tb1.HCD =  tb3.HCD"
-        strSQL += " inner join JISYFINP4 As tb4 On tb1.HCD =  tb4.HCD"
+        ' Rows are matched on HCD, NENDO and TCD.
+        strSQL += " inner join JISYFINP2 As tb2 On tb1.HCD =  tb2.HCD AND tb1.NENDO = tb2.NENDO AND tb1.TCD = tb2.TCD"
+        strSQL += " inner join JISYFINP3 As tb3 On tb1.HCD =  tb3.HCD AND tb1.NENDO = tb3.NENDO AND tb1.TCD = tb3.TCD"
+        strSQL += " inner join JISYFINP4 As tb4 On tb1.HCD =  tb4.HCD AND tb1.NENDO = tb4.NENDO AND tb1.TCD = tb4.TCD"
         ' File lines come out sorted by NENDO, then by HCD. The loop applies no other ordering.
         strSQL += " ORDER BY tb1.NENDO ASC , tb1.HCD ASC "
         ' Stays False until the last statement. Errors are rethrown, so a failed run never hands

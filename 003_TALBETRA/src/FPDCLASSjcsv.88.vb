@@ -409,13 +409,11 @@ Partial Public Class FPDCLASSjcsv
         strSQL = strSQL & ",tb4.J401809 As tb4_J401809"
         strSQL = strSQL & ",tb4.J401909 As tb4_J401909"
         strSQL = strSQL & " from JISYFINP1 As tb1 "
-        ' The three joins match on HCD only. NENDO and TCD come from tb1 alone. An HCD that is
-        ' missing from any of the four tables produces no CSV row. An HCD that appears more than
-        ' once in a table produces one row per combination: two tb1 rows and two tb2 rows for the
-        ' same HCD give four CSV lines.
-        strSQL = strSQL & " inner join JISYFINP2 As tb2 On tb1.HCD =  tb2.HCD"
-        strSQL = strSQL & " inner join JISYFINP3 As tb3 On tb1.HCD =  tb3.HCD"
-        strSQL = strSQL & " inner join JISYFINP4 As tb4 On tb1.HCD =  tb4.HCD"
+        ' Rows are matched on HCD, NENDO and TCD. An HCD that is missing from any of the four tables
+        ' produces no CSV row.
+        strSQL = strSQL & " inner join JISYFINP2 As tb2 On tb1.HCD =  tb2.HCD AND tb1.NENDO = tb2.NENDO AND tb1.TCD = tb2.TCD"
+        strSQL = strSQL & " inner join JISYFINP3 As tb3 On tb1.HCD =  tb3.HCD AND tb1.NENDO = tb3.NENDO AND tb1.TCD = tb3.TCD"
+        strSQL = strSQL & " inner join JISYFINP4 As tb4 On tb1.HCD =  tb4.HCD AND tb1.NENDO = tb4.NENDO AND tb1.TCD = tb4.TCD"
         ' Lines are written in ascending NENDO, then HCD. Nothing else in this method sorts the
         ' output.
         strSQL = strSQL & " ORDER BY tb1.NENDO ASC , tb1.HCD ASC "

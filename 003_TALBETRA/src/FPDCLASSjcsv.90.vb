@@ -379,13 +379,12 @@ Partial Public Class FPDCLASSjcsv
         SQLcmd += ",tb4.J401709 As tb4_J401709"
         SQLcmd += ",tb4.J401809 As tb4_J401809"
         SQLcmd += ",tb4.J401909 As tb4_J401909"
-        ' The inner joins match on HCD alone. An HCD missing from any of the four tables drops out
-        ' of the export entirely. An HCD with several rows in a joined table yields one output
-        ' line per combination of rows.
+        ' Rows are matched on HCD, NENDO and TCD. An HCD missing from any of the four tables drops
+        ' out of the export entirely.
         SQLcmd += " from JISYFINP1 As tb1 "
-        SQLcmd += " inner join JISYFINP2 As tb2 On tb1.HCD =  tb2.HCD"
-        SQLcmd += " inner join JISYFINP3 As tb3 On tb1.HCD =  tb3.HCD"
-        SQLcmd += " inner join JISYFINP4 As tb4 On tb1.HCD =  tb4.HCD"
+        SQLcmd += " inner join JISYFINP2 As tb2 On tb1.HCD =  tb2.HCD AND tb1.NENDO = tb2.NENDO AND tb1.TCD = tb2.TCD"
+        SQLcmd += " inner join JISYFINP3 As tb3 On tb1.HCD =  tb3.HCD AND tb1.NENDO = tb3.NENDO AND tb1.TCD = tb3.TCD"
+        SQLcmd += " inner join JISYFINP4 As tb4 On tb1.HCD =  tb4.HCD AND tb1.NENDO = tb4.NENDO AND tb1.TCD = tb4.TCD"
         ' Lines come out sorted by year, then by insurer number, both ascending. There is no WHERE
         ' clause, so every row the joins produce is written.
         SQLcmd += " ORDER BY tb1.NENDO ASC , tb1.HCD ASC "

@@ -377,11 +377,11 @@ Partial Public Class FPDCLASSjcsv
         wSqlSTRx = wSqlSTRx & ",tb4.J401809 As tb4_J401809"
         wSqlSTRx = wSqlSTRx & ",tb4.J401909 As tb4_J401909"
         wSqlSTRx = wSqlSTRx & " from JISYFINP1 As tb1 "
-        ' tb2 to tb4 are matched to tb1 on HCD alone. Because these are inner joins, an insurer
-        ' missing from any one of the four tables gets no output line at all.
-        wSqlSTRx = wSqlSTRx & " inner join JISYFINP2 As tb2 On tb1.HCD =  tb2.HCD"
-        wSqlSTRx = wSqlSTRx & " inner join JISYFINP3 As tb3 On tb1.HCD =  tb3.HCD"
-        wSqlSTRx = wSqlSTRx & " inner join JISYFINP4 As tb4 On tb1.HCD =  tb4.HCD"
+        ' Rows are matched on HCD, NENDO and TCD. Because these are inner joins, an insurer missing
+        ' from any one of the four tables gets no output line at all.
+        wSqlSTRx = wSqlSTRx & " inner join JISYFINP2 As tb2 On tb1.HCD =  tb2.HCD AND tb1.NENDO = tb2.NENDO AND tb1.TCD = tb2.TCD"
+        wSqlSTRx = wSqlSTRx & " inner join JISYFINP3 As tb3 On tb1.HCD =  tb3.HCD AND tb1.NENDO = tb3.NENDO AND tb1.TCD = tb3.TCD"
+        wSqlSTRx = wSqlSTRx & " inner join JISYFINP4 As tb4 On tb1.HCD =  tb4.HCD AND tb1.NENDO = tb4.NENDO AND tb1.TCD = tb4.TCD"
         ' Output lines follow this order: by year, then by insurer number, each compared in its
         ' stored column type.
         wSqlSTRx = wSqlSTRx & " ORDER BY tb1.NENDO ASC , tb1.HCD ASC "

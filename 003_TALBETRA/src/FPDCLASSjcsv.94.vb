@@ -392,12 +392,12 @@ Partial Public Class FPDCLASSjcsv
         SQL &= ",tb4.J401809 As tb4_J401809"
         SQL &= ",tb4.J401909 As tb4_J401909"
         SQL &= " from JISYFINP1 As tb1 "
-        ' These are inner joins on HCD. An HCD missing from any of JISYFINP2, JISYFINP3 or
+        ' Rows are matched on HCD, NENDO and TCD. An HCD missing from any of JISYFINP2, JISYFINP3 or
         ' JISYFINP4 produces no output row, so its figures from the other tables are not exported
         ' either.
-        SQL &= " inner join JISYFINP2 As tb2 On tb1.HCD =  tb2.HCD"
-        SQL &= " inner join JISYFINP3 As tb3 On tb1.HCD =  tb3.HCD"
-        SQL &= " inner join JISYFINP4 As tb4 On tb1.HCD =  tb4.HCD"
+        SQL &= " inner join JISYFINP2 As tb2 On tb1.HCD =  tb2.HCD AND tb1.NENDO = tb2.NENDO AND tb1.TCD = tb2.TCD"
+        SQL &= " inner join JISYFINP3 As tb3 On tb1.HCD =  tb3.HCD AND tb1.NENDO = tb3.NENDO AND tb1.TCD = tb3.TCD"
+        SQL &= " inner join JISYFINP4 As tb4 On tb1.HCD =  tb4.HCD AND tb1.NENDO = tb4.NENDO AND tb1.TCD = tb4.TCD"
         ' Output order is fiscal year ascending, then insurer number ascending, as the database
         ' sorts these column types. This is the order the rows appear in the file.
         SQL &= " ORDER BY tb1.NENDO ASC , tb1.HCD ASC "

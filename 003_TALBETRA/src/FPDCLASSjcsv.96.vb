@@ -392,11 +392,12 @@ Partial Public Class FPDCLASSjcsv
         SQLtxt += ",tb4.J401809 As tb4_J401809"
         SQLtxt += ",tb4.J401909 As tb4_J401909"
         SQLtxt += " from JISYFINP1 As tb1 "
-        ' Inner joins mean an insurer code reaches the file only if it has a row in all four
-        ' tables. A code missing from any one of them produces no line.
-        SQLtxt += " inner join JISYFINP2 As tb2 On tb1.HCD =  tb2.HCD"
-        SQLtxt += " inner join JISYFINP3 As tb3 On tb1.HCD =  tb3.HCD"
-        SQLtxt += " inner join JISYFINP4 As tb4 On tb1.HCD =  tb4.HCD"
+        ' Rows are matched on HCD, NENDO and TCD. Inner joins mean an insurer code reaches the file
+        ' only if it has a row in all four tables. A code missing from any one of them produces no
+        ' line.
+        SQLtxt += " inner join JISYFINP2 As tb2 On tb1.HCD =  tb2.HCD AND tb1.NENDO = tb2.NENDO AND tb1.TCD = tb2.TCD"
+        SQLtxt += " inner join JISYFINP3 As tb3 On tb1.HCD =  tb3.HCD AND tb1.NENDO = tb3.NENDO AND tb1.TCD = tb3.TCD"
+        SQLtxt += " inner join JISYFINP4 As tb4 On tb1.HCD =  tb4.HCD AND tb1.NENDO = tb4.NENDO AND tb1.TCD = tb4.TCD"
         ' Lines come out sorted by year first, then by insurer code.
         SQLtxt += " ORDER BY tb1.NENDO ASC , tb1.HCD ASC "
 

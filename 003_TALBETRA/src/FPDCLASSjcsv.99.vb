@@ -388,11 +388,10 @@ Partial Public Class FPDCLASSjcsv
         ' Because all joins are inner, an HCD that is missing from any one of the four tables
         ' produces no line at all.
         cSQL += " from JISYFINP1 As tb1 "
-        ' Sections 2 to 4 are matched to tb1 by HCD alone. Each matching combination of rows
-        ' becomes its own output line.
-        cSQL += " inner join JISYFINP2 As tb2 On tb1.HCD =  tb2.HCD"
-        cSQL += " inner join JISYFINP3 As tb3 On tb1.HCD =  tb3.HCD"
-        cSQL += " inner join JISYFINP4 As tb4 On tb1.HCD =  tb4.HCD"
+        ' Rows are matched on HCD, NENDO and TCD.
+        cSQL += " inner join JISYFINP2 As tb2 On tb1.HCD =  tb2.HCD AND tb1.NENDO = tb2.NENDO AND tb1.TCD = tb2.TCD"
+        cSQL += " inner join JISYFINP3 As tb3 On tb1.HCD =  tb3.HCD AND tb1.NENDO = tb3.NENDO AND tb1.TCD = tb3.TCD"
+        cSQL += " inner join JISYFINP4 As tb4 On tb1.HCD =  tb4.HCD AND tb1.NENDO = tb4.NENDO AND tb1.TCD = tb4.TCD"
         ' Lines come out by year first, then by insurer number, both ascending.
         cSQL += " ORDER BY tb1.NENDO ASC , tb1.HCD ASC "
 

@@ -30,9 +30,9 @@ Partial Public Class FPDCLASSjcsv
             Next
         Next
         sqlstr.Append(" from JISYFINP1 As tb1 ")
-        sqlstr.Append(" inner join JISYFINP2 As tb2 On tb1.HCD =  tb2.HCD")
-        sqlstr.Append(" inner join JISYFINP3 As tb3 On tb1.HCD =  tb3.HCD")
-        sqlstr.Append(" inner join JISYFINP4 As tb4 On tb1.HCD =  tb4.HCD")
+        sqlstr.Append(" inner join JISYFINP2 As tb2 On tb1.HCD =  tb2.HCD AND tb1.NENDO = tb2.NENDO AND tb1.TCD = tb2.TCD")
+        sqlstr.Append(" inner join JISYFINP3 As tb3 On tb1.HCD =  tb3.HCD AND tb1.NENDO = tb3.NENDO AND tb1.TCD = tb3.TCD")
+        sqlstr.Append(" inner join JISYFINP4 As tb4 On tb1.HCD =  tb4.HCD AND tb1.NENDO = tb4.NENDO AND tb1.TCD = tb4.TCD")
         sqlstr.Append(" ORDER BY tb1.NENDO ASC , tb1.HCD ASC ")
 
         ' 合計欄の参照（１行／保険者）

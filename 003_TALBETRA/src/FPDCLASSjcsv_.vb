@@ -391,14 +391,12 @@ Partial Public Class FPDCLASSjcsv
         mSQL &= ",tb4.J401709 As tb4_J401709"
         mSQL &= ",tb4.J401809 As tb4_J401809"
         mSQL &= ",tb4.J401909 As tb4_J401909"
-        ' The four tables are paired on HCD alone, and NENDO and TCD are read from tb1 only. These
-        ' are inner joins, so an HCD that has no row in any one of JISYFINP2, JISYFINP3 or
-        ' JISYFINP4 gives no output line. Each combination of matching rows across the four tables
-        ' becomes its own line.
+        ' Rows are matched on HCD, NENDO and TCD. These are inner joins, so an HCD that has no row
+        ' in any one of JISYFINP2, JISYFINP3 or JISYFINP4 gives no output line.
         mSQL &= " from JISYFINP1 As tb1 "
-        mSQL &= " inner join JISYFINP2 As tb2 On tb1.HCD =  tb2.HCD"
-        mSQL &= " inner join JISYFINP3 As tb3 On tb1.HCD =  tb3.HCD"
-        mSQL &= " inner join JISYFINP4 As tb4 On tb1.HCD =  tb4.HCD"
+        mSQL &= " inner join JISYFINP2 As tb2 On tb1.HCD =  tb2.HCD AND tb1.NENDO = tb2.NENDO AND tb1.TCD = tb2.TCD"
+        mSQL &= " inner join JISYFINP3 As tb3 On tb1.HCD =  tb3.HCD AND tb1.NENDO = tb3.NENDO AND tb1.TCD = tb3.TCD"
+        mSQL &= " inner join JISYFINP4 As tb4 On tb1.HCD =  tb4.HCD AND tb1.NENDO = tb4.NENDO AND tb1.TCD = tb4.TCD"
         ' Lines are ordered by tb1.NENDO and then tb1.HCD, both ascending, using the database's
         ' comparison for their stored types.
         mSQL &= " ORDER BY tb1.NENDO ASC , tb1.HCD ASC "
