@@ -195,7 +195,7 @@ Partial Public Class FPDCLASSjH30
                             If dateNendo.Trim() <> "" And strJigyouBangou.Trim() <> "" Then
                                 ' The name is looked up for the same NENDO text with 区分=2. Quotes
                                 ' are doubled both in the lookup key and in the returned name.
-                                strSQL = strSQL & ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & strDate & "' AND 区分=2 AND CD='" & strJigyouBangou.Replace("'", "''") & "'"), "'", "''") & "'"
+                                strSQL = strSQL & ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & strDate & "' AND 区分=2 AND CD='" & strJigyouBangou.Trim().Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 strSQL = strSQL & ",J0010 = ''"
                             End If

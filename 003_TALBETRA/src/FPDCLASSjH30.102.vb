@@ -212,7 +212,7 @@ Partial Public Class FPDCLASSjH30
                             If Not NENDO.Trim = "" And Not KRECCD1.Trim = "" Then
                                 ' The name comes from 附表事業名, matched on the same year, 区分=2 and
                                 ' the division's code.
-                                SQLSTR = SQLSTR & ",J0010 = '" & SqlQuote(Refer("附表事業名", "中名称", "NENDO='" & NENDODATE & "' AND 区分=2 AND CD='" & SqlQuote(KRECCD1) & "'")) & "'"
+                                SQLSTR = SQLSTR & ",J0010 = '" & SqlQuote(Refer("附表事業名", "中名称", "NENDO='" & NENDODATE & "' AND 区分=2 AND CD='" & SqlQuote(KRECCD1.Trim) & "'")) & "'"
                             Else
                                 SQLSTR = SQLSTR & ",J0010 = ''"
                             End If

@@ -116,7 +116,7 @@ Partial Public Class FPDCLASSjH30
                             If wNENDO.Trim <> "" And w事業存在.Trim <> "" Then
                                 ' The program name comes from 附表事業名 with 区分=2, keyed by the same
                                 ' date text that goes into NENDO.
-                                UPDATE_Sql &= ",J0010 = '" & CStr(Refer("附表事業名", "中名称", "NENDO='" & w年度日付 & "' AND 区分=2 AND CD='" & w事業存在.Replace("'", "''") & "'")).Replace("'", "''") & "'"
+                                UPDATE_Sql &= ",J0010 = '" & CStr(Refer("附表事業名", "中名称", "NENDO='" & w年度日付 & "' AND 区分=2 AND CD='" & w事業存在.Trim.Replace("'", "''") & "'")).Replace("'", "''") & "'"
                             Else
                                 UPDATE_Sql &= ",J0010 = ''"
                             End If

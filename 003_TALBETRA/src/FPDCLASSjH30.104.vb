@@ -102,7 +102,7 @@ Partial Public Class FPDCLASSjH30
                             wSQL = wSQL & ",J0003 = '" & QuoteSqlText4(If(wJ0001_0047.Trim <> "", wJ0001_0047.Substring(2, 2).Trim, "")) & "'"
                             wSQL = wSQL & ",J0004 = '" & QuoteSqlText4(If(wJ0001_0047.Trim <> "", wJ0001_0047.Substring(4, 2).Trim, "")) & "'"
                             If tFROM.Trim <> "" And wJ0001_0047.Trim <> "" Then
-                                wSQL = wSQL & ",J0010 = '" & QuoteSqlText4(Refer("附表事業名", "中名称", "NENDO='" & wNENDO & "' AND 区分=2 AND CD='" & QuoteSqlText4(wJ0001_0047) & "'")) & "'"
+                                wSQL = wSQL & ",J0010 = '" & QuoteSqlText4(Refer("附表事業名", "中名称", "NENDO='" & wNENDO & "' AND 区分=2 AND CD='" & QuoteSqlText4(wJ0001_0047.Trim) & "'")) & "'"
                             Else
                                 wSQL = wSQL & ",J0010 = ''"
                             End If

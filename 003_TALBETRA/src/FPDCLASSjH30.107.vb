@@ -167,7 +167,7 @@ Partial Public Class FPDCLASSjH30
                             strsql &= ",J0003 = '" & If(shomei.Trim <> "", shomei.Substring(2, 2).Trim, "").Replace("'", "''") & "'"
                             strsql &= ",J0004 = '" & If(shomei.Trim <> "", shomei.Substring(4, 2).Trim, "").Replace("'", "''") & "'"
                             If ymd.Trim <> "" And shomei.Trim <> "" Then
-                                strsql &= ",J0010 = '" & CStr(Refer("附表事業名", "中名称", "NENDO='" & ym & "' AND 区分=2 AND CD='" & shomei.Replace("'", "''") & "'")).Replace("'", "''") & "'"
+                                strsql &= ",J0010 = '" & CStr(Refer("附表事業名", "中名称", "NENDO='" & ym & "' AND 区分=2 AND CD='" & shomei.Trim.Replace("'", "''") & "'")).Replace("'", "''") & "'"
                             Else
                                 strsql &= ",J0010 = ''"
                             End If

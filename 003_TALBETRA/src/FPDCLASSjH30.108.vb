@@ -123,7 +123,7 @@ Partial Public Class FPDCLASSjH30
                                 ' skips the name lookup and stores an empty name.
                                 If s年度.Trim <> "" And s事業.Trim <> "" Then
                                     strSQLcmd = strSQLcmd & ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & st年度 & "' AND 区分=2 AND " & _
-                                                 "CD='" & s事業.Replace("'", "''") & "'"), "'", "''") & "'"
+                                                 "CD='" & s事業.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                                 Else
                                     strSQLcmd = strSQLcmd & ",J0010 = ''"
                                 End If

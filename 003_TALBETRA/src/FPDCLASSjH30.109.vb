@@ -170,7 +170,7 @@ Partial Public Class FPDCLASSjH30
                                 ' J0010 takes 中名称 from 附表事業名 for the same year, 区分=2 and the
                                 ' facility code. A blank code writes an empty name without the
                                 ' lookup.
-                                sqlﾜｰｸ = sqlﾜｰｸ & ",J0010 = '" & QuoteSqlText(Refer("附表事業名", "中名称", "NENDO='" & 対象年度 & "' AND 区分=2 AND CD='" & QuoteSqlText(入所施設障害児) & "'")) & "'"
+                                sqlﾜｰｸ = sqlﾜｰｸ & ",J0010 = '" & QuoteSqlText(Refer("附表事業名", "中名称", "NENDO='" & 対象年度 & "' AND 区分=2 AND CD='" & QuoteSqlText(入所施設障害児.Trim) & "'")) & "'"
                             Else
                                 sqlﾜｰｸ = sqlﾜｰｸ & ",J0010 = ''"
                             End If

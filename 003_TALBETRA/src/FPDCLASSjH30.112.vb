@@ -70,7 +70,7 @@ Partial Public Class FPDCLASSjH30
                             strSQL = strSQL & ",J0004 = '" & If(sJ0002.Trim <> "", sJ0002.Substring(4, 2).Trim.Replace("'", "''"), "") & "'"
 
                             If strPCA年度.Trim <> "" And sJ0002.Trim <> "" Then
-                                strSQL = strSQL & ",J0010 = '" & If(CStr(Refer("附表事業名", "中名称", "NENDO='" & revKEY2 & "' AND 区分=2 AND CD='" & sJ0002.Replace("'", "''") & "'")), "").Replace("'", "''") & "'"
+                                strSQL = strSQL & ",J0010 = '" & If(CStr(Refer("附表事業名", "中名称", "NENDO='" & revKEY2 & "' AND 区分=2 AND CD='" & sJ0002.Trim.Replace("'", "''") & "'")), "").Replace("'", "''") & "'"
                             Else
                                 strSQL = strSQL & ",J0010 = ''"
                             End If

@@ -182,7 +182,7 @@ Partial Public Class FPDCLASSjH30
                             If str年度.Trim <> "" And str項目.Trim <> "" Then
                                 ' J0010 is looked up in 附表事業名 by year and item code with 区分=2, and
                                 ' only when the item code is not blank.
-                                strsql = strsql & ",J0010 = '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & SqlLiteralText(gYY開始月) & "' AND 区分=2 AND CD='" & SqlLiteralText(str項目) & "'")) & "'"
+                                strsql = strsql & ",J0010 = '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & SqlLiteralText(gYY開始月) & "' AND 区分=2 AND CD='" & SqlLiteralText(str項目.Trim) & "'")) & "'"
                             Else
                                 strsql = strsql & ",J0010 = ''"
                             End If

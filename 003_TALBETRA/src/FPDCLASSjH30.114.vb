@@ -79,7 +79,7 @@ Partial Public Class FPDCLASSjH30
                             SQLSTR += ",J0003 = '" + SqlStrLit(If(W_J0201.Trim <> "", W_J0201.Substring(2, 2).Trim, "")) + "'"
                             SQLSTR += ",J0004 = '" + SqlStrLit(If(W_J0201.Trim <> "", W_J0201.Substring(4, 2).Trim, "")) + "'"
                             If WW_YYYYMMDD.Trim <> "" And W_J0201.Trim <> "" Then
-                                SQLSTR += ",J0010 = '" + SqlStrLit(Refer("附表事業名", "中名称", "NENDO='" + WW_NENDO + "' AND 区分=2 AND CD='" + SqlStrLit(W_J0201) + "'")) + "'"
+                                SQLSTR += ",J0010 = '" + SqlStrLit(Refer("附表事業名", "中名称", "NENDO='" + WW_NENDO + "' AND 区分=2 AND CD='" + SqlStrLit(W_J0201.Trim) + "'")) + "'"
                             Else
                                 SQLSTR += ",J0010 = ''"
                             End If

@@ -243,14 +243,13 @@ Partial Public Class FPDCLASSjH30
                                 sSQL = sSQL & ",J0004 = '" & If(wrec61_60.Trim <> "", wrec61_60.Substring(&H4, &H2).Trim, "").Replace("'", "''") & "'"
                                 ' ｋ年度 is always eight digits, so only a blank code leads to the
                                 ' empty name. The name is looked up in 附表事業名 by the date text in
-                                ' wSeireki, 区分=2 and the code as it stands, untrimmed. The insert
-                                ' branch passes the code trimmed.
+                                ' wSeireki, 区分=2 and the trimmed code, as in the insert branch.
                                 If ｋ年度.Trim <> "" And wrec61_60.Trim <> "" Then
                                     sSQL = sSQL & ",J0010 = '" &
                                             Replace(Refer("附表事業名", "中名称",
                                                   "NENDO='" & wSeireki & "'" &
                                                     " AND 区分=2" &
-                                                    " AND CD='" & wrec61_60.Replace("'", "''") & "'"), "'", "''") & "'"
+                                                    " AND CD='" & wrec61_60.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
 
                                 Else
                                     sSQL = sSQL & ",J0010 = ''"
@@ -477,8 +476,8 @@ Partial Public Class FPDCLASSjH30
                                     sSQL = sSQL & ",'" & If(wrec61_60.Trim <> "", wrec61_60.Substring(&H2, &H2).Trim, "").Replace("'", "''") & "'"
                                     sSQL = sSQL & ",'" & If(wrec61_60.Trim <> "", wrec61_60.Substring(&H4, &H2).Trim, "").Replace("'", "''") & "'"
                                     If ｋ年度.Trim <> "" And wrec61_60.Trim <> "" Then
-                                        ' This is the same name lookup as in the update, but here
-                                        ' the code is trimmed before it is quoted.
+                                        ' This is the same name lookup as in the update, with the code
+                                        ' trimmed before it is quoted.
                                         sSQL = sSQL & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wSeireki & "' AND 区分=2 AND CD='" & wrec61_60.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                                     Else
                                         sSQL = sSQL & ",''"

@@ -240,7 +240,7 @@ Partial Public Class FPDCLASSjH30
                             If tuki.Trim <> "" And WK1.Trim <> "" Then
                                 ' The name is looked up in 附表事業名 with the same January-first NENDO
                                 ' text and 区分=2.
-                                dbsy += ",J0010 = '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & G_Date & "' AND 区分=2 AND CD='" & SqlLiteralText(WK1) & "'")) & "'"
+                                dbsy += ",J0010 = '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & G_Date & "' AND 区分=2 AND CD='" & SqlLiteralText(WK1.Trim) & "'")) & "'"
                             Else
                                 dbsy += ",J0010 = ''"
                             End If

@@ -84,8 +84,8 @@ Partial Public Class FPDCLASSjH30
                             ' decides whether the name is looked up.
                             If stDate.Trim() <> "" And Tigyocd.Trim() <> "" Then
                                 ' The name comes from 中名称 in 附表事業名 for this year, 区分=2 and the
-                                ' code as read, padding included.
-                                W1STR = W1STR + ",J0010 = '" + Replace(Refer("附表事業名", "中名称", "NENDO='" + vNendo + "' AND 区分=2 AND CD='" + Replace(Tigyocd, "'", "''") + "'"), "'", "''") + "'"
+                                ' trimmed code.
+                                W1STR = W1STR + ",J0010 = '" + Replace(Refer("附表事業名", "中名称", "NENDO='" + vNendo + "' AND 区分=2 AND CD='" + Replace(Tigyocd.Trim(), "'", "''") + "'"), "'", "''") + "'"
                             Else
                                 W1STR = W1STR + ",J0010 = ''"
                             End If
@@ -157,7 +157,7 @@ Partial Public Class FPDCLASSjH30
                                 W1STR = W1STR + ",'" + If(Tigyocd.Trim() <> "", Replace(Tigyocd.Substring(2, 2).Trim(), "'", "''"), "") + "'"
                                 W1STR = W1STR + ",'" + If(Tigyocd.Trim() <> "", Replace(Tigyocd.Substring(4, 2).Trim(), "'", "''"), "") + "'"
                                 If stDate.Trim() <> "" And Tigyocd.Trim() <> "" Then
-                                    ' Unlike the update path, the code is trimmed before this
+                                    ' As in the update path, the code is trimmed before this
                                     ' lookup.
                                     W1STR = W1STR + ", '" + Replace(Refer("附表事業名", "中名称", "NENDO='" + vNendo + "' AND 区分=2 AND CD='" + Replace(Tigyocd.Trim(), "'", "''") + "'"), "'", "''") + "'"
                                 Else

@@ -106,7 +106,7 @@ Partial Public Class FPDCLASSjH30
                             If NENDO1.Trim <> "" And rcrd.Trim <> "" Then
                                 ' Middle name from 附表事業名 for this year with 区分=2, looked up by the
                                 ' full line code.
-                                strSQL += ",J0010 = '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & strnen & "' AND 区分=2 AND CD='" & SqlText(rcrd) & "'")) & "'"
+                                strSQL += ",J0010 = '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & strnen & "' AND 区分=2 AND CD='" & SqlText(rcrd.Trim) & "'")) & "'"
                             Else
                                 ' A blank line code gives empty J0002 to J0004 and an empty J0010.
                                 ' Any non-blank code must be at least six characters long, or

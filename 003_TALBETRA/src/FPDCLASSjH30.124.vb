@@ -62,7 +62,7 @@ Partial Public Class FPDCLASSjH30
                             wseSQL &= ",J0003 = '" & SqlText(If(w項目コード.Trim <> "", w項目コード.Substring(2, 2).Trim, "")) & "'"
                             wseSQL &= ",J0004 = '" & SqlText(If(w項目コード.Trim <> "", w項目コード.Substring(4, 2).Trim, "")) & "'"
                             If w和暦年月.Trim <> "" And w項目コード.Trim <> "" Then
-                                wseSQL &= ",J0010 = '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & w年月 & "' AND 区分=2 AND CD='" & SqlText(w項目コード) & "'")) & "'"
+                                wseSQL &= ",J0010 = '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & w年月 & "' AND 区分=2 AND CD='" & SqlText(w項目コード.Trim) & "'")) & "'"
                             Else
                                 wseSQL &= ",J0010 = ''"
                             End If

@@ -86,7 +86,7 @@ Partial Public Class FPDCLASSjH30
                             SQL = SQL & ",J0004 = '" & If(JOBUN.Trim <> "", JOBUN.Substring(4, 2).Trim(), "") & "'"
                             If gg.Trim <> "" And
                                JOBUN.Trim <> "" Then
-                                SQL = SQL & ",J0010 = '" & Refer("附表事業名", "中名称", "NENDO='" & NENDO & "' AND 区分=2 AND CD='" & JOBUN & "'") & "'"
+                                SQL = SQL & ",J0010 = '" & Refer("附表事業名", "中名称", "NENDO='" & NENDO & "' AND 区分=2 AND CD='" & JOBUN.Trim & "'") & "'"
                             Else
                                 SQL = SQL & ",J0010 = ''"
                             End If

@@ -246,7 +246,7 @@ Partial Public Class FPDCLASSjH30
                             ' Without a code the lookup is skipped and the name is written as an
                             ' empty string.
                             If CALCNEN.Trim <> "" And J0001.Trim <> "" Then
-                                str = str + ",J0010 = '" + EscapeSqlText(Refer("附表事業名", "中名称", "NENDO='" + 計算可能年度 + "' AND 区分=2 AND CD='" + EscapeSqlText(J0001) + "'")) + "'"
+                                str = str + ",J0010 = '" + EscapeSqlText(Refer("附表事業名", "中名称", "NENDO='" + 計算可能年度 + "' AND 区分=2 AND CD='" + EscapeSqlText(J0001.Trim) + "'")) + "'"
                             Else
                                 str = str + ",J0010 = ''"
                             End If
@@ -462,8 +462,8 @@ Partial Public Class FPDCLASSjH30
                                 str = str + ",'" + EscapeSqlText(If(J0001.Trim <> "", J0001.Substring(0, 2).Trim, "")) + "'"
                                 str = str + ",'" + EscapeSqlText(If(J0001.Trim <> "", J0001.Substring(2, 2).Trim, "")) + "'"
                                 str = str + ",'" + EscapeSqlText(If(J0001.Trim <> "", J0001.Substring(4, 2).Trim, "")) + "'"
-                                ' The name lookup is the same as in the update, except that the
-                                ' code is trimmed before it is matched here.
+                                ' The name lookup is the same as in the update, with the code
+                                ' trimmed before it is matched.
                                 If CALCNEN.Trim <> "" And J0001.Trim <> "" Then
                                     str = str + ", '" + EscapeSqlText(Refer("附表事業名", "中名称", "NENDO='" + 計算可能年度 + "' AND 区分=2 AND CD='" + EscapeSqlText(J0001.Trim) + "'")) + "'"
                                 Else

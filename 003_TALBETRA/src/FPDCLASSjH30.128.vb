@@ -159,7 +159,7 @@ Partial Public Class FPDCLASSjH30
                                 ' the lookup. The name is read from 附表事業名 by the NENDO text and
                                 ' the code with 区分=2, so that table's NENDO must use the same date
                                 ' text form as strNENDO.
-                                strSQL = strSQL & ",J0010 = '" & SqlQuoteText(CStr(Refer("附表事業名", "中名称", "NENDO='" & strNENDO & "' AND 区分=2 AND CD='" & SqlQuoteText(bufJigyouName) & "'"))) & "'"
+                                strSQL = strSQL & ",J0010 = '" & SqlQuoteText(CStr(Refer("附表事業名", "中名称", "NENDO='" & strNENDO & "' AND 区分=2 AND CD='" & SqlQuoteText(bufJigyouName.Trim()) & "'"))) & "'"
                             Else
                                 strSQL = strSQL & ",J0010 = ''"
                             End If
@@ -366,8 +366,8 @@ Partial Public Class FPDCLASSjH30
                                 strSQL = strSQL & ",'" & SqlQuoteText(If(bufJigyouName.Trim() <> "", bufJigyouName.Substring(4, 2).Trim(), "")) & "'"
                                 'J0010 保健事業名
                                 If wymd.Trim() <> "" And bufJigyouName.Trim() <> "" Then
-                                    ' This is the same lookup as in the UPDATE, except that here
-                                    ' the code is trimmed before matching.
+                                    ' This is the same lookup as in the UPDATE, with the code
+                                    ' trimmed before matching.
                                     strSQL = strSQL & ", '" & SqlQuoteText(CStr(Refer("附表事業名", "中名称", "NENDO='" & strNENDO & "' AND 区分=2 AND CD='" & SqlQuoteText(bufJigyouName.Trim()) & "'"))) & "'"
                                 Else
                                     strSQL = strSQL & ",''"

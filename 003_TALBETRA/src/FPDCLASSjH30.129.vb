@@ -95,7 +95,7 @@ Partial Public Class FPDCLASSjH30
                             ' 統計年度 is always eight characters here, so only a blank code selects
                             ' the empty J0010. The name comes from 附表事業名 with 区分=2 for this year
                             ' and code.
-                            If 統計年度.Trim <> "" And WorkJ0002.Trim <> "" Then SQLSTRING &= ",J0010 = '" & Y07021F14SqlText(Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & Y07021F14SqlText(WorkJ0002) & "'")) & "'" Else SQLSTRING &= ",J0010 = ''"
+                            If 統計年度.Trim <> "" And WorkJ0002.Trim <> "" Then SQLSTRING &= ",J0010 = '" & Y07021F14SqlText(Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & Y07021F14SqlText(WorkJ0002.Trim) & "'")) & "'" Else SQLSTRING &= ",J0010 = ''"
                             ' Val turns blank or non-numeric text into 0, so missing figures are
                             ' stored as zero rather than failing.
                             SQLSTRING &= ",J0011 = " & If(中分類コード = 46, Val(work46(1)), If(中分類コード = 47, Val(work46(10)), If(中分類コード = 48, Val(work46(19)),
@@ -193,8 +193,8 @@ Partial Public Class FPDCLASSjH30
                                 SQLSTRING &= ",'" & Y07021F14SqlText(If(WorkJ0002.Trim <> "", WorkJ0002.Substring(0, 2).Trim, "")) & "'"
                                 SQLSTRING &= ",'" & Y07021F14SqlText(If(WorkJ0002.Trim <> "", WorkJ0002.Substring(2, 2).Trim, "")) & "'"
                                 SQLSTRING &= ",'" & Y07021F14SqlText(If(WorkJ0002.Trim <> "", WorkJ0002.Substring(4, 2).Trim, "")) & "'"
-                                ' The INSERT trims the code before the name lookup, while the
-                                ' UPDATE passes it untrimmed.
+                                ' The UPDATE trims the code before the name lookup, as the
+                                ' INSERT does.
                                 If 統計年度.Trim <> "" And WorkJ0002.Trim <> "" Then SQLSTRING &= ", '" & Y07021F14SqlText(Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & Y07021F14SqlText(WorkJ0002.Trim) & "'")) & "'" Else SQLSTRING &= ",''"
                                 SQLSTRING &= "," & If(中分類コード = 46, Val(work46(1)), If(中分類コード = 47, Val(work46(10)), If(中分類コード = 48, Val(work46(19)),
                                                            If(中分類コード = 49, Val(work46(28)), If(中分類コード = 50, Val(work46(37)), If(中分類コード = 51, Val(work46(46)),

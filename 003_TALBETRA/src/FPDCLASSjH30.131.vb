@@ -127,7 +127,7 @@ Partial Public Class FPDCLASSjH30
                             ' strBufNen is never blank, so only the code decides whether the name
                             ' is looked up. A blank code writes an empty name.
                             If Not strBufNen.Trim = "" And Not JISYFDW2J0009.Trim = "" Then
-                                SQL = SQL & ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & strupNen & "' AND 区分=2 AND CD='" & Replace(JISYFDW2J0009, "'", "''") & "'"), "'", "''") & "'"
+                                SQL = SQL & ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & strupNen & "' AND 区分=2 AND CD='" & Replace(JISYFDW2J0009.Trim, "'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SQL = SQL & ",J0010 = ''"
                             End If

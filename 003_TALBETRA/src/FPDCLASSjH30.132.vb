@@ -107,7 +107,7 @@ Partial Public Class FPDCLASSjH30
                             ' The business name comes from 附表事業名 (中名称, 区分=2) for this year and
                             ' code. With a blank code, J0010 is left empty.
                             If 日付.Trim <> "" And J0010.Trim <> "" Then
-                                KeyValue = KeyValue & ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO=" & "'" & 年度2 & "'" & " AND 区分=2 AND CD=" & "'" & J0010.Replace("'", "''") & "'"), "'", "''") & "'"
+                                KeyValue = KeyValue & ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO=" & "'" & 年度2 & "'" & " AND 区分=2 AND CD=" & "'" & J0010.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 KeyValue = KeyValue & ",J0010 = ''"
                             End If

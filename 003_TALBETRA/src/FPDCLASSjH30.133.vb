@@ -127,10 +127,9 @@ Partial Public Class FPDCLASSjH30
                             ' ﾃﾞﾌｫﾙﾄ年度 is never blank here, so in practice only a blank code leads
                             ' to an empty J0010.
                             If ﾃﾞﾌｫﾙﾄ年度.Trim <> "" And 事業分類コード.Trim <> "" Then
-                                ' This looks up 中名称 for this year's text, 区分=2 and the full code.
-                                ' Here the code goes in untrimmed, while the INSERT branch trims
-                                ' it. The two lookups differ only when the code carries spaces.
-                                sSql = sSql & ",J0010 = " & "'" & Replace(Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & 事業分類コード.Replace("'", "''") & "'"), "'", "''") & "'"
+                                ' This looks up 中名称 for this year's text, 区分=2 and the trimmed
+                                ' code, as the INSERT branch does.
+                                sSql = sSql & ",J0010 = " & "'" & Replace(Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & 事業分類コード.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 sSql = sSql & ",J0010 = ''"
                             End If

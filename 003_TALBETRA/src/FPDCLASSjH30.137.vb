@@ -187,7 +187,7 @@ Partial Public Class FPDCLASSjH30
                             sql = sql & ",J0003 = '" & (If(wj事業名.Trim <> "", wj事業名.Substring(2, 2).Trim, "")) & "'" '介護予防給付費等対象事業
                             sql = sql & ",J0004 = '" & (If(wj事業名.Trim <> "", wj事業名.Substring(4, 2).Trim, "")) & "'" '地域支援事業
                             If 年度.Trim <> "" And wj事業名.Trim <> "" Then
-                                sql = sql & ",J0010 = '" & Refer("附表事業名", "中名称", "NENDO='" & 年度8 & "' AND 区分=2 AND CD='" & wj事業名 & "'") & "'"
+                                sql = sql & ",J0010 = '" & Refer("附表事業名", "中名称", "NENDO='" & 年度8 & "' AND 区分=2 AND CD='" & wj事業名.Trim & "'") & "'"
                             Else
                                 sql = sql & ",J0010 = ''"
                             End If

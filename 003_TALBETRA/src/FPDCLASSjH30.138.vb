@@ -99,7 +99,7 @@ Partial Public Class FPDCLASSjH30
                             ' DtYMD is always an eight-character date here, so only a blank code
                             ' skips the name lookup.
                             If DtYMD.Trim <> "" And JigyoCd.Trim <> "" Then
-                                SQLWK = SQLWK & ",J0010 = '" & SqlEscapeF12(Refer("附表事業名", "中名称", "NENDO='" & WK_NENDO & "' AND 区分=2 AND CD='" & SqlEscapeF12(JigyoCd) & "'")) & "'"                       '事業名称 
+                                SQLWK = SQLWK & ",J0010 = '" & SqlEscapeF12(Refer("附表事業名", "中名称", "NENDO='" & WK_NENDO & "' AND 区分=2 AND CD='" & SqlEscapeF12(JigyoCd.Trim) & "'")) & "'"                       '事業名称 
                             Else
                                 SQLWK = SQLWK & ",J0010 = ''"                       '事業名称 
                             End If

@@ -167,7 +167,7 @@ Partial Public Class FPDCLASSjH30
                                 ' Appending "" turns a missing result into an empty string before
                                 ' quoting. work11 is always built above and is never empty, so
                                 ' only a blank code skips the lookup.
-                                sSQL = sSQL & ",J0010 = '" & (Refer("附表事業名", "中名称", "NENDO='" & w_date & "'" & " AND 区分=2" & " AND CD='" & event_cd.Replace("'", "''") & "'") & "").Replace("'", "''") & "'"
+                                sSQL = sSQL & ",J0010 = '" & (Refer("附表事業名", "中名称", "NENDO='" & w_date & "'" & " AND 区分=2" & " AND CD='" & event_cd.Trim.Replace("'", "''") & "'") & "").Replace("'", "''") & "'"
                             Else
                                 sSQL = sSQL & ",J0010 = ''"
                             End If

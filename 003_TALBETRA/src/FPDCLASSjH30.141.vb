@@ -177,10 +177,10 @@ Partial Public Class FPDCLASSjH30
                             strSQL = strSQL & ",J0004 = '" & If(str附表.Trim() <> "", str附表.Substring(4, 2).Trim(), "").Replace("'", "''") & "'"
                             'U0010         "NO2-3"項目 九州運輸局コードに紐づいている事業所名
                             If strTargetNendo.Trim() <> "" And str附表.Trim() <> "" Then
-                                ' The office name is looked up by the year text, 区分 2 and the code
-                                ' as read, untrimmed. strTargetNendo always has 8 characters here,
+                                ' The office name is looked up by the year text, 区分 2 and the
+                                ' trimmed code. strTargetNendo always has 8 characters here,
                                 ' so only a blank code selects the empty name.
-                                strSQL = strSQL & ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & strNenndo & "' AND 区分=2 AND CD='" & str附表.Replace("'", "''") & "'"), "'", "''") & "'"
+                                strSQL = strSQL & ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & strNenndo & "' AND 区分=2 AND CD='" & str附表.Trim().Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 strSQL = strSQL & ",J0010 = ''"
                             End If

@@ -269,7 +269,7 @@ Partial Public Class FPDCLASSjH30
                                 ' looked up. The lookup matches NENDO against p実日付's text, with
                                 ' 区分=2 and CD equal to the office number quoted through
                                 ' SqlLiteral.
-                                s値 = s値 & ",J0010 = '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & p実日付 & "' AND 区分=2 AND CD='" & SqlLiteral(s事業所番号) & "'")) & "'"
+                                s値 = s値 & ",J0010 = '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & p実日付 & "' AND 区分=2 AND CD='" & SqlLiteral(s事業所番号.Trim) & "'")) & "'"
                             Else
                                 s値 = s値 & ",J0010 = ''"
                             End If
@@ -538,8 +538,8 @@ Partial Public Class FPDCLASSjH30
                                 'JIS年度と事業所番号由来の値より事業名を設定
                                 If pJIGYO_DATE.Trim <> "" And
                                         s事業所番号.Trim() <> "" Then
-                                    ' This is the same 附表事業名 lookup as the update, except that the
-                                    ' office number is trimmed before it is quoted.
+                                    ' This is the same 附表事業名 lookup as the update, with the
+                                    ' office number trimmed before it is quoted.
                                     s値 = s値 & ", '" & SqlLiteral(Refer("附表事業名", "中名称",
                                     "NENDO='" & p実日付 & "' AND 区分=2 AND CD='" & SqlLiteral(s事業所番号.Trim) & "'")) & "'"
                                 Else

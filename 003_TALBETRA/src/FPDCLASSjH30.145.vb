@@ -164,11 +164,10 @@ Partial Public Class FPDCLASSjH30
                             sql += ",J0003 = '" & EscapeSqlLiteral(If(j1.Trim <> "", j1.Substring(2, 2).Trim, "")) & "'"
                             sql += ",J0004 = '" & EscapeSqlLiteral(If(j1.Trim <> "", j1.Substring(4, 2).Trim, "")) & "'"
                             ' w_NENDO is always an eight-digit string, so only j1 decides whether
-                            ' the name is looked up. This update passes j1 untrimmed to Refer,
-                            ' while the insert passes j1.Trim. A padded code can therefore match
-                            ' in one statement and not in the other.
+                            ' the name is looked up. This update passes j1.Trim to Refer, as
+                            ' the insert does.
                             If w_NENDO.Trim <> "" And j1.Trim <> "" Then
-                                sql += ",J0010 = '" & EscapeSqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & w_Y & "' AND 区分=2 AND CD='" & EscapeSqlLiteral(j1) & "'")) & "'"
+                                sql += ",J0010 = '" & EscapeSqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & w_Y & "' AND 区分=2 AND CD='" & EscapeSqlLiteral(j1.Trim) & "'")) & "'"
                             Else
                                 sql += ",J0010 = ''"
                             End If

@@ -133,7 +133,7 @@ Partial Public Class FPDCLASSjH30
                             If NEN.Trim <> "" And w事業区分.Trim <> "" Then
                                 ' The name comes from 附表事業名 for the same year with 区分=2. Embedded
                                 ' quotes are doubled before the value goes into the SQL text.
-                                sqlS += ",J0010 = '" & CStr(Refer("附表事業名", "中名称", "NENDO='" & wYYYY & "' AND 区分=2 AND CD='" & w事業区分.Replace("'", "''") & "'")).Replace("'", "''") & "'"
+                                sqlS += ",J0010 = '" & CStr(Refer("附表事業名", "中名称", "NENDO='" & wYYYY & "' AND 区分=2 AND CD='" & w事業区分.Trim().Replace("'", "''") & "'")).Replace("'", "''") & "'"
                             Else
                                 sqlS += ",J0010 = ''"
                             End If

@@ -134,7 +134,7 @@ Partial Public Class FPDCLASSjH30
                             SQLSTRING += ",J0004 = '" & SqlLiteralText(If(W0001F.Trim <> "", W0001F.Substring(4, 2).Trim, "")) & "'"
 
                             If WW_NENNO.Trim <> "" And W0001F.Trim <> "" Then
-                                SQLSTRING += ",J0010 = '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & WS_NENDO & "' AND 区分=2 AND CD='" & SqlLiteralText(W0001F) & "'")) & "'"
+                                SQLSTRING += ",J0010 = '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & WS_NENDO & "' AND 区分=2 AND CD='" & SqlLiteralText(W0001F.Trim) & "'")) & "'"
                             Else
                                 SQLSTRING += ",J0010 = ''"
                             End If

@@ -113,7 +113,7 @@ Partial Public Class FPDCLASSjH30
                             wSQL = wSQL & ",J0004 = '" & Replace(If(J0002.Trim <> "", J0002.Substring(4, 2).Trim, ""), "'", "''") & "'"
                             If fyyyy.Trim <> "" And J0002.Trim <> "" Then
                                 ' The name is looked up by year, 区分=2 and the full code.
-                                wSQL = wSQL & ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNENDOS2 & "' AND 区分=2 AND CD='" & Replace(J0002, "'", "''") & "'"), "'", "''") & "'"
+                                wSQL = wSQL & ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNENDOS2 & "' AND 区分=2 AND CD='" & Replace(J0002.Trim, "'", "''") & "'"), "'", "''") & "'"
                             Else
                                 wSQL = wSQL & ",J0010 = ''"
                             End If

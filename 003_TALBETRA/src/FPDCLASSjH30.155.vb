@@ -188,7 +188,7 @@ Partial Public Class FPDCLASSjH30
                                 ' The name comes from 附表事業名 for this year with 区分=2. A failed
                                 ' lookup is not checked here, so whatever Refer returns is
                                 ' written.
-                                sql += ",J0010 = '" + Replace(Refer("附表事業名", "中名称", "NENDO='" & wNENDO & "' AND 区分=2 AND CD='" & strJigyomei.Replace("'", "''") & "'"), "'", "''") + "'"
+                                sql += ",J0010 = '" + Replace(Refer("附表事業名", "中名称", "NENDO='" & wNENDO & "' AND 区分=2 AND CD='" & strJigyomei.Trim.Replace("'", "''") & "'"), "'", "''") + "'"
                             Else
                                 sql += ",J0010 = ''"
                             End If
@@ -264,9 +264,7 @@ Partial Public Class FPDCLASSjH30
                                 sql += ",'" + If(strJigyomei.Trim <> "", strJigyomei.Substring(0, 2).Trim, "").Replace("'", "''") + "'"
                                 sql += ",'" + If(strJigyomei.Trim <> "", strJigyomei.Substring(2, 2).Trim, "").Replace("'", "''") + "'"
                                 sql += ",'" + If(strJigyomei.Trim <> "", strJigyomei.Substring(4, 2).Trim, "").Replace("'", "''") + "'"
-                                ' Unlike the update, the lookup here uses the trimmed code, so the
-                                ' two paths match names differently when the code has surrounding
-                                ' spaces.
+                                ' As in the update, the lookup here uses the trimmed code.
                                 If strNENDO.Trim <> "" And strJigyomei.Trim <> "" Then
                                     ' 事業名
                                     sql += ", '" + Replace(Refer("附表事業名", "中名称", "NENDO='" & wNENDO & "' AND 区分=2 AND CD='" & strJigyomei.Trim.Replace("'", "''") & "'"), "'", "''") + "'"

@@ -246,7 +246,7 @@ Partial Public Class FPDCLASSjH30
                             ' lookup takes the middle name from 附表事業名 for this year with 区分=2.
                             ' Quotes are doubled both in the lookup code and in the returned name.
                             If WK1年度.Trim <> "" And WK事業名.Trim <> "" Then
-                                S = S & ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & WK1年度No & "' AND 区分=2 AND CD='" & Replace(WK事業名, "'", "''") & "'"), "'", "''") & "'"
+                                S = S & ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & WK1年度No & "' AND 区分=2 AND CD='" & Replace(WK事業名.Trim, "'", "''") & "'"), "'", "''") & "'"
                             Else
                                 S = S & ",J0010 = ''"
                             End If

@@ -79,7 +79,7 @@ Partial Public Class FPDCLASSjH30
                             SQLSTR += ",J0003 = '" + If(JIG.Trim <> "", JIG.Substring(2, 2).Trim, "") + "'"
                             SQLSTR += ",J0004 = '" + If(JIG.Trim <> "", JIG.Substring(4, 2).Trim, "") + "'"
                             If fYMD.Trim <> "" And JIG.Trim <> "" Then
-                                SQLSTR += ",J0010 = '" + Refer("附表事業名", "中名称", "NENDO='" + fNEN + "' AND 区分=2 AND CD='" + JIG + "'") + "'"
+                                SQLSTR += ",J0010 = '" + Refer("附表事業名", "中名称", "NENDO='" + fNEN + "' AND 区分=2 AND CD='" + JIG.Trim + "'") + "'"
                             Else
                                 SQLSTR += ",J0010 = ''"
                             End If

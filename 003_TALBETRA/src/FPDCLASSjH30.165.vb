@@ -117,7 +117,7 @@ Partial Public Class FPDCLASSjH30
                             If 年度.Trim <> "" And F標準4桁コード.Trim <> "" Then
                                 ' Looks up the name from 附表事業名 by this year, 区分=2 and the code.
                                 ' Without a code, J0010 is set to empty.
-                                SQL = SQL & ",J0010 = '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & SqlText(西暦日付) & "' AND 区分=2 AND CD='" & SqlText(F標準4桁コード) & "'")) & "'"
+                                SQL = SQL & ",J0010 = '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & SqlText(西暦日付) & "' AND 区分=2 AND CD='" & SqlText(F標準4桁コード.Trim) & "'")) & "'"
                             Else
                                 SQL = SQL & ",J0010 = ''"
                             End If

@@ -94,7 +94,7 @@ Partial Public Class FPDCLASSjH30
                             If h開始年月.Trim <> "" And j事業コード.Trim <> "" Then
                                 ' J0010 is the 中名称 from 附表事業名 for this year, with 区分=2 and the
                                 ' business code.
-                                sql &= ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & h年度 & "' AND 区分=2 AND CD='" & Replace(j事業コード, "'", "''") & "'"), "'", "''") & "'"
+                                sql &= ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & h年度 & "' AND 区分=2 AND CD='" & Replace(j事業コード.Trim, "'", "''") & "'"), "'", "''") & "'"
                             Else
                                 sql &= ",J0010 = ''"
                             End If

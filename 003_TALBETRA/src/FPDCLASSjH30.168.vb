@@ -83,7 +83,7 @@ Partial Public Class FPDCLASSjH30
                             ' WS定計算 is always eight characters here, so only a blank code skips
                             ' the name lookup and leaves J0010 empty.
                             If WS定計算.Trim <> "" And wA001_1.Trim <> "" Then
-                                WW_SQL = WW_SQL & ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & wA001_1.Replace("'", "''") & "'"), "'", "''") & "'"
+                                WW_SQL = WW_SQL & ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & wA001_1.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 WW_SQL = WW_SQL & ",J0010 = ''"
                             End If

@@ -95,7 +95,7 @@ Partial Public Class FPDCLASSjH30
                             If NENDO.Trim() <> "" And targetNO.Trim() <> "" Then
                                 ' The middle name is looked up by survey year, 区分 2 and the code.
                                 ' A blank code writes an empty name without a lookup.
-                                w = w & ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & 調査年度 & "' AND 区分=2 AND CD='" & Replace(targetNO, "'", "''") & "'"), "'", "''") & "'"
+                                w = w & ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & 調査年度 & "' AND 区分=2 AND CD='" & Replace(targetNO.Trim(), "'", "''") & "'"), "'", "''") & "'"
                             Else
                                 w = w & ",J0010 = ''"
                             End If

@@ -183,9 +183,9 @@ Partial Public Class FPDCLASSjH30
                             ' An empty code leaves J0010 empty without a lookup.
                             If wDate.Trim <> "" And wNinsyoushaNa.Trim <> "" Then
                                 ' The name is the 中名称 of 附表事業名 for this NENDO, 区分=2 and the
-                                ' untrimmed code. Its quotes are doubled again before splicing,
+                                ' trimmed code. Its quotes are doubled again before splicing,
                                 ' because the lookup result is itself text.
-                                SQLcmd = SQLcmd & ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sDate & "' AND 区分=2 AND CD='" & wNinsyoushaNa.Replace("'", "''") & "'"), "'", "''") & "'"
+                                SQLcmd = SQLcmd & ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sDate & "' AND 区分=2 AND CD='" & wNinsyoushaNa.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SQLcmd = SQLcmd & ",J0010 = ''"
                             End If

@@ -144,7 +144,7 @@ Partial Public Class FPDCLASSjH30
                             If 年度K.Trim <> "" And w事業CD.Trim <> "" Then
                                 ' J0010 is the name looked up by the year text, 区分=2 and the full
                                 ' code. A blank code leaves it empty with no lookup.
-                                SQL = SQL & ",J0010 = '" & EscapeSqlText(Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & EscapeSqlText(w事業CD) & "'")) & "'"
+                                SQL = SQL & ",J0010 = '" & EscapeSqlText(Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & EscapeSqlText(w事業CD.Trim) & "'")) & "'"
                             Else
                                 SQL = SQL & ",J0010 = ''"
                             End If

@@ -128,7 +128,7 @@ Partial Public Class FPDCLASSjH30
                                 ' The name comes from 附表事業名 with 区分=2 for this year and code.
                                 ' Quotes are doubled twice: once for the lookup condition and once
                                 ' for the value written here.
-                                str &= ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & CStr(w_NengetuDate) & "' AND 区分=2 AND CD='" & w_RecName_JISY08F.Replace("'", "''") & "'"), "'", "''") & "'"
+                                str &= ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & CStr(w_NengetuDate) & "' AND 区分=2 AND CD='" & w_RecName_JISY08F.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 ' A blank slot code stores an empty name instead of doing a
                                 ' lookup.

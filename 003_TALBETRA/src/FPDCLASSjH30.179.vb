@@ -134,7 +134,7 @@ Partial Public Class FPDCLASSjH30
                                 sSql = sSql & ",J0010 = '" & Me.Refer("附表事業名", "中名称",
                                                                       "NENDO='" & 年度 & "' " &
                                                                        "AND 区分=2 " &
-                                                                       "AND CD='" & 事業名 & "'") & "'"
+                                                                       "AND CD='" & 事業名.Trim & "'") & "'"
                             Else
                                 sSql = sSql & ",J0010 = ''"
                             End If

@@ -177,7 +177,7 @@ Partial Public Class FPDCLASSjH30
                                 ' J0010 takes 中名称 from 附表事業名 for the same NENDO text and 区分=2,
                                 ' keyed by the name code. 附表事業名's NENDO has to be stored in the
                                 ' same text form as m年度 for a match.
-                                strSQL += ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & m年度 & "' AND 区分=2 AND CD='" & Replace(D事業分類名, "'", "''") & "'"), "'", "''") & "'"
+                                strSQL += ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & m年度 & "' AND 区分=2 AND CD='" & Replace(D事業分類名.Trim, "'", "''") & "'"), "'", "''") & "'"
                             Else
                                 strSQL += ",J0010 = ''"
                             End If

@@ -236,9 +236,9 @@ Partial Public Class FPDCLASSjH30
                             ' W作成年月日 is always 8 characters, so only the service-code test can
                             ' send this to the empty branch.
                             If W作成年月日.Trim <> "" And W事業名.Trim <> "" Then
-                                ' The UPDATE passes the untrimmed code to this lookup, while the
-                                ' INSERT passes the trimmed one.
-                                SQLCmd += ",J0010 = " + "'" + QuoteSqlText(Refer("附表事業名", "中名称", "NENDO='" + W年度 + "' AND 区分=2 AND CD='" + QuoteSqlText(W事業名) + "'")) + "'"
+                                ' The UPDATE passes the trimmed code to this lookup, as the
+                                ' INSERT does.
+                                SQLCmd += ",J0010 = " + "'" + QuoteSqlText(Refer("附表事業名", "中名称", "NENDO='" + W年度 + "' AND 区分=2 AND CD='" + QuoteSqlText(W事業名.Trim) + "'")) + "'"
                             Else
                                 SQLCmd += ",J0010 = ''"
                             End If
@@ -307,9 +307,8 @@ Partial Public Class FPDCLASSjH30
                                 SQLCmd += ",'" + QuoteSqlText(If(W事業名.Trim <> "", W事業名.Substring(2, 2).Trim, "")) + "'"
                                 SQLCmd += ",'" + QuoteSqlText(If(W事業名.Trim <> "", W事業名.Substring(4, 2).Trim, "")) + "'"
                                 If W作成年月日.Trim <> "" And W事業名.Trim <> "" Then
-                                    ' Apart from trimming the lookup code, this value list repeats
-                                    ' the SET expressions of the UPDATE. A change to one path must
-                                    ' be made in the other.
+                                    ' This value list repeats the SET expressions of the UPDATE.
+                                    ' A change to one path must be made in the other.
                                     SQLCmd += ", '" + QuoteSqlText(Refer("附表事業名", "中名称", "NENDO='" + W年度 + "' AND 区分=2 AND CD='" + QuoteSqlText(W事業名.Trim) + "'")) + "'"
                                 Else
                                     SQLCmd += ",''"

@@ -134,7 +134,7 @@ Partial Public Class FPDCLASSjH30
                             SqlTxt &= ",J0003 = '" & EscSqlLiteral(If(wJ0002.Trim <> "", wJ0002.Substring(2, 2).Trim, "")) & "'"
                             SqlTxt &= ",J0004 = '" & EscSqlLiteral(If(wJ0002.Trim <> "", wJ0002.Substring(4, 2).Trim, "")) & "'"
                             If DPNENDO.Trim <> "" And wJ0002.Trim <> "" Then
-                                SqlTxt &= ",J0010 = '" & EscSqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & NENDO & "' AND 区分=2 AND CD='" & EscSqlLiteral(wJ0002) & "'")) & "'"
+                                SqlTxt &= ",J0010 = '" & EscSqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & NENDO & "' AND 区分=2 AND CD='" & EscSqlLiteral(wJ0002.Trim) & "'")) & "'"
                             Else
                                 SqlTxt &= ",J0010 = ''"
                             End If

@@ -195,7 +195,7 @@ Partial Public Class FPDCLASSjH30
                                 ' decides whether the name lookup runs. A blank code stores an
                                 ' empty name.
                                 If str年度.Trim <> "" And str事業所.Trim <> "" Then
-                                    strSQL = strSQL & ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & str年度日 & "' AND 区分=2 AND CD='" & Replace(str事業所, "'", "''") & "'"), "'", "''") & "'"
+                                    strSQL = strSQL & ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & str年度日 & "' AND 区分=2 AND CD='" & Replace(str事業所.Trim, "'", "''") & "'"), "'", "''") & "'"
                                 Else
                                     strSQL = strSQL & ",J0010 = " & "''"
                                 End If
@@ -270,8 +270,8 @@ Partial Public Class FPDCLASSjH30
                                     strSQL = strSQL & ",'" & If(str事業所.Trim <> "", str事業所.Substring(4, 2).Trim().Replace("'", "''"), "") & "'"
 
                                     If str年度.Trim <> "" And str事業所.Trim <> "" Then
-                                        ' Here the lookup code is trimmed before use. In the
-                                        ' update branch the code is passed untrimmed.
+                                        ' Here the lookup code is trimmed before use, as in the
+                                        ' update branch.
                                         strSQL = strSQL & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & str年度日 & "' AND 区分=2 AND CD='" & str事業所.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                                     Else
                                         strSQL = strSQL & "," & "''"

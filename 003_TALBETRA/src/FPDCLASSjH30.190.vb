@@ -70,7 +70,7 @@ Partial Public Class FPDCLASSjH30
                             SQLSTRING &= ",J0003 = '" & If(J0010.Trim <> "", J0010.Substring(2, 2).Trim, "") & "'"
                             SQLSTRING &= ",J0004 = '" & If(J0010.Trim <> "", J0010.Substring(4, 2).Trim, "") & "'"
                             If NENDO.Trim <> "" And J0010.Trim <> "" Then
-                                SQLSTRING &= ",J0010 = '" & Refer("附表事業名", "中名称", "NENDO='" & WDATE & "' AND " & "区分=2" & " AND " & "CD='" & J0010 & "'") & "'"
+                                SQLSTRING &= ",J0010 = '" & Refer("附表事業名", "中名称", "NENDO='" & WDATE & "' AND " & "区分=2" & " AND " & "CD='" & J0010.Trim & "'") & "'"
                             Else
                                 SQLSTRING &= ",J0010 = ''"
                             End If

@@ -62,7 +62,7 @@ Partial Public Class FPDCLASSjH30
                                 SQLSTR = SQLSTR & ",J0003 = '" & If(SJI.Trim <> "", SJI.Substring(2, 2).Trim, "") & "'"
                                 SQLSTR = SQLSTR & ",J0004 = '" & If(SJI.Trim <> "", SJI.Substring(4, 2).Trim, "") & "'"
                                 If G.Trim <> "" And SJI.Trim <> "" Then
-                                    SQLSTR = SQLSTR & ",J0010 = '" & Refer("附表事業名", "中名称", "NENDO='" & NenDo2 & "' AND 区分=2 AND CD='" & SJI & "'") & "'"
+                                    SQLSTR = SQLSTR & ",J0010 = '" & Refer("附表事業名", "中名称", "NENDO='" & NenDo2 & "' AND 区分=2 AND CD='" & SJI.Trim & "'") & "'"
                                 Else
                                     SQLSTR = SQLSTR & ",J0010 = ''"
                                 End If

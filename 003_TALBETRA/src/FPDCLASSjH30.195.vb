@@ -272,7 +272,7 @@ Partial Public Class FPDCLASSjH30
                                              "中名称",
                                              "NENDO='" & dｗ年度 & "' " &
                                              "AND 区分=2 " & _
-                                             "AND CD='" & Replace(ww, "'", "''") & "'"
+                                             "AND CD='" & Replace(ww.Trim, "'", "''") & "'"
                                              ), "'", "''") & "'"
                             Else
                                 SQL = SQL & ",J0010 = ''"

@@ -67,7 +67,7 @@ Partial Public Class FPDCLASSjH30
                             SQL = SQL & ",J0003 = '" & QuoteSqlText2(If(s事業区分.Trim <> "", s事業区分.Substring(2, 2).Trim, "")) & "'"
                             SQL = SQL & ",J0004 = '" & QuoteSqlText2(If(s事業区分.Trim <> "", s事業区分.Substring(4, 2).Trim, "")) & "'"
                             If j年度.Trim <> "" And s事業区分.Trim <> "" Then
-                                SQL = SQL & ",J0010 = '" & QuoteSqlText2(Refer("附表事業名", "中名称", "NENDO='" & j年度日 & "' AND 区分=2 AND CD='" & QuoteSqlText2(s事業区分) & "'")) & "'"
+                                SQL = SQL & ",J0010 = '" & QuoteSqlText2(Refer("附表事業名", "中名称", "NENDO='" & j年度日 & "' AND 区分=2 AND CD='" & QuoteSqlText2(s事業区分.Trim) & "'")) & "'"
                             Else
                                 SQL = SQL & ",J0010 = ''"
                             End If

@@ -169,11 +169,10 @@ Partial Public Class FPDCLASSjH30
                             ' wYYYYMMDD is always eight characters here, so only a blank code
                             ' skips the name lookup.
                             If Not wYYYYMMDD.Trim = "" And Not wJCODE.Trim = "" Then
-                                ' The name lookup matches CD on the untrimmed code and NENDO on
-                                ' the wNENDO text. The insert below trims the code before the same
-                                ' lookup, so a padded code can resolve differently on the two
-                                ' paths. If() turns a Nothing result into "".
-                                sqlstr = sqlstr & ",J0010 = " & "'" & If(Refer("附表事業名", "中名称", "NENDO='" & wNENDO & "' AND 区分=2 AND CD='" & wJCODE.Replace("'", "''") & "'"), "").Replace("'", "''") & "'"
+                                ' The name lookup matches CD on the trimmed code and NENDO on
+                                ' the wNENDO text, as the insert below does. If() turns a Nothing
+                                ' result into "".
+                                sqlstr = sqlstr & ",J0010 = " & "'" & If(Refer("附表事業名", "中名称", "NENDO='" & wNENDO & "' AND 区分=2 AND CD='" & wJCODE.Trim.Replace("'", "''") & "'"), "").Replace("'", "''") & "'"
                             Else
                                 sqlstr = sqlstr & ",J0010 = " & "''"
                             End If
@@ -409,7 +408,7 @@ Partial Public Class FPDCLASSjH30
                                 sqlstr = sqlstr & ",'" & If(Not wJCODE.Trim = "", wJCODE.Substring(2, 2).Trim().Replace("'", "''"), "") & "'"
                                 sqlstr = sqlstr & ",'" & If(Not wJCODE.Trim = "", wJCODE.Substring(4, 2).Trim().Replace("'", "''"), "") & "'"
                                 If Not wYYYYMMDD.Trim = "" And Not wJCODE.Trim = "" Then
-                                    ' Here the code is trimmed before the lookup, unlike the
+                                    ' Here the code is trimmed before the lookup, as in the
                                     ' update path.
                                     sqlstr = sqlstr & ", '" & If(Refer("附表事業名", "中名称", "NENDO='" & wNENDO & "' AND 区分=2 AND CD='" & wJCODE.Trim.Replace("'", "''") & "'"), "").Replace("'", "''") & "'"
                                 Else

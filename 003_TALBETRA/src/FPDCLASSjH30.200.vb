@@ -253,7 +253,7 @@ Partial Public Class FPDCLASSjH30
                                 ' The business name is looked up only for a nonblank code, by the
                                 ' year text, 区分=2 and the code. Its quotes are doubled before it
                                 ' goes into the statement.
-                                wSQL = wSQL & ",J0010 = '" & CStr(Refer("附表事業名", "中名称", "NENDO='" & wNENDOstr & "' AND 区分=2 AND CD='" & ListDATA2.Replace("'", "''") & "'")).Replace("'", "''") & "'"
+                                wSQL = wSQL & ",J0010 = '" & CStr(Refer("附表事業名", "中名称", "NENDO='" & wNENDOstr & "' AND 区分=2 AND CD='" & ListDATA2.Trim.Replace("'", "''") & "'")).Replace("'", "''") & "'"
                             Else
                                 wSQL = wSQL & ",J0010 = ''"
                             End If

@@ -135,7 +135,7 @@ Partial Public Class FPDCLASSjH30
                             WORK2 = WORK2 & ",J0003 = '" & SqlStr(If(WORK_J0002.Trim() <> "", WORK_J0002.Substring(2, 2).Trim(), "")) & "'"
                             WORK2 = WORK2 & ",J0004 = '" & SqlStr(If(WORK_J0002.Trim() <> "", WORK_J0002.Substring(4, 2).Trim(), "")) & "'"
                             If work_Year.Trim() <> "" And WORK_J0002.Trim() <> "" Then
-                                WORK2 = WORK2 & ",J0010 = '" & SqlStr(Refer("附表事業名", "中名称", "NENDO='" & strNENDO & "' AND 区分=2 AND CD='" & SqlStr(WORK_J0002) & "'")) & "'"
+                                WORK2 = WORK2 & ",J0010 = '" & SqlStr(Refer("附表事業名", "中名称", "NENDO='" & strNENDO & "' AND 区分=2 AND CD='" & SqlStr(WORK_J0002.Trim()) & "'")) & "'"
                             Else
                                 WORK2 = WORK2 & ",J0010 = ''"
                             End If

@@ -217,7 +217,7 @@ Partial Public Class FPDCLASSjH30
                             If wNENDO.Trim <> "" And JJJ.Trim <> "" Then
                                 ' The business name is looked up by the text date wSR and the code
                                 ' with 区分=2. Its result is quoted again before it enters the SQL.
-                                wSQL = wSQL & ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wSR & "' AND 区分=2 AND CD='" & Replace(JJJ, "'", "''") & "'"), "'", "''") & "'"
+                                wSQL = wSQL & ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wSR & "' AND 区分=2 AND CD='" & Replace(JJJ.Trim, "'", "''") & "'"), "'", "''") & "'"
                             Else
                                 wSQL = wSQL & ",J0010 = ''"
                             End If
@@ -290,7 +290,7 @@ Partial Public Class FPDCLASSjH30
                                 wSQL = wSQL & ",'" & Replace(If(JJJ.Trim <> "", JJJ.Substring(4, 2).Trim, ""), "'", "''") & "'"
 
                                 If wNENDO.Trim <> "" And JJJ.Trim <> "" Then
-                                    ' Here the code is trimmed before the lookup, unlike in the
+                                    ' Here the code is trimmed before the lookup, as in the
                                     ' UPDATE path.
                                     wSQL = wSQL & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wSR & "' AND 区分=2 AND CD='" & Replace(JJJ.Trim, "'", "''") & "'"), "'", "''") & "'"
                                 Else

@@ -118,7 +118,7 @@ Partial Public Class FPDCLASSjH30
                             SQL += ",J0004 = '" & EscapeSqlLiteral2(If(中項目.Trim() <> "", 中項目.Substring(4, 2).Trim(), "")) & "'"
 
                             If nendo.Trim() <> "" And 中項目.Trim() <> "" Then
-                                SQL += ",J0010 = '" & EscapeSqlLiteral2(Refer("附表事業名", "中名称", "NENDO='" & tuki & "' AND 区分=2 AND CD='" & EscapeSqlLiteral2(中項目) & "'")) & "'"
+                                SQL += ",J0010 = '" & EscapeSqlLiteral2(Refer("附表事業名", "中名称", "NENDO='" & tuki & "' AND 区分=2 AND CD='" & EscapeSqlLiteral2(中項目.Trim()) & "'")) & "'"
                             Else
                                 SQL += ",J0010 = ''"
                             End If

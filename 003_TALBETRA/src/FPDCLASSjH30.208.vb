@@ -129,7 +129,7 @@ Partial Public Class FPDCLASSjH30
                                 ' The name comes from 附表事業名 for this year with 区分=2 and the
                                 ' project code. The result is escaped before it is placed in the
                                 ' literal.
-                                SQL += ",J0010 = '" & SqlTextLiteral(Refer("附表事業名", "中名称", "NENDO='" & wDATE & "' AND 区分=2 AND CD='" & SqlTextLiteral(wJ0001) & "'")) & "'"
+                                SQL += ",J0010 = '" & SqlTextLiteral(Refer("附表事業名", "中名称", "NENDO='" & wDATE & "' AND 区分=2 AND CD='" & SqlTextLiteral(wJ0001.Trim()) & "'")) & "'"
                             Else
                                 SQL += ",J0010 = ''"
                             End If

@@ -213,7 +213,7 @@ Partial Public Class FPDCLASSjH30
                                                                 , "中名称" _
                                                                 , "NENDO='" & tou年月 & "'" _
                                                                 & " AND 区分=2" _
-                                                                & " AND CD='" & SqlTextLiteral(事業所番号ワーク) & "'")) & "'"
+                                                                & " AND CD='" & SqlTextLiteral(事業所番号ワーク.Trim) & "'")) & "'"
                             Else
                                 sSQLD = sSQLD & ",J0010 = ''"
                             End If

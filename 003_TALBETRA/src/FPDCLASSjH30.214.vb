@@ -129,7 +129,7 @@ Partial Public Class FPDCLASSjH30
                             ' to an empty J0010. The name is looked up for the same year with
                             ' 区分=2.
                             If wNENDO.Trim <> "" And wHKBN.Trim <> "" Then
-                                JISH09 = JISH09 & ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wTargetNendo & "' AND 区分=2 AND CD='" & Replace(wHKBN, "'", "''") & "'"), "'", "''") & "'"
+                                JISH09 = JISH09 & ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wTargetNendo & "' AND 区分=2 AND CD='" & Replace(wHKBN.Trim, "'", "''") & "'"), "'", "''") & "'"
                             Else
                                 JISH09 = JISH09 & ",J0010 = ''"
                             End If

@@ -108,7 +108,7 @@ Partial Public Class FPDCLASSjH30
                             If w年月.Trim <> "" And w事業略称.Trim <> "" Then
                                 ' The middle name is looked up by year and code with 区分 2. A blank
                                 ' code stores an empty name.
-                                strSQL = strSQL & ",J0010 = '" & Replace(CStr(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & Replace(w事業略称, "'", "''") & "'")), "'", "''") & "'"
+                                strSQL = strSQL & ",J0010 = '" & Replace(CStr(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & Replace(w事業略称.Trim, "'", "''") & "'")), "'", "''") & "'"
                             Else
                                 strSQL = strSQL & ",J0010 = ''"
                             End If

@@ -171,7 +171,7 @@ Partial Public Class FPDCLASSjH30
                             ' to ''. Otherwise the name is looked up in 附表事業名 with 区分=2 for the
                             ' same year.
                             If j様式年度.Trim <> "" And w項目コード.Trim <> "" Then
-                                W1Sql = W1Sql & ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & N様式年度 & "' AND 区分=2 AND CD='" & w項目コード.Replace("'", "''") & "'"), "'", "''") & "'"
+                                W1Sql = W1Sql & ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & N様式年度 & "' AND 区分=2 AND CD='" & w項目コード.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 W1Sql = W1Sql & ",J0010 = ''"
                             End If

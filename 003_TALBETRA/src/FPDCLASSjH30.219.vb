@@ -179,7 +179,7 @@ Partial Public Class FPDCLASSjH30
                             ' J0010 is the 中名称 looked up in 附表事業名 with 区分=2 for the full code and
                             ' the same year.
                             If WNENDO.Trim <> "" And j0002.Trim <> "" Then
-                                SQL &= ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & iWNENDO & "' AND 区分=2 AND CD='" & Replace(j0002, "'", "''") & "'"), "'", "''") & "'"
+                                SQL &= ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & iWNENDO & "' AND 区分=2 AND CD='" & Replace(j0002.Trim, "'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SQL &= ",J0010 = ''"
                             End If

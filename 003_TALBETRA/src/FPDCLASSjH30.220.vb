@@ -50,7 +50,7 @@ Partial Public Class FPDCLASSjH30
                             sSql = sSql & ",J0003 = '" & SqlQuoteText((If(enddata.Trim <> "", enddata.Substring(2, 2).Trim, ""))) & "'"
                             sSql = sSql & ",J0004 = '" & SqlQuoteText((If(enddata.Trim <> "", enddata.Substring(4, 2).Trim, ""))) & "'"
                             If 年度1.Trim <> "" And enddata.Trim <> "" Then
-                                sSql = sSql & ",J0010 = '" & SqlQuoteText(Refer("附表事業名", "中名称", "NENDO='" & strYear & "' AND 区分=2 AND CD='" & SqlQuoteText(enddata) & "'")) & "'"
+                                sSql = sSql & ",J0010 = '" & SqlQuoteText(Refer("附表事業名", "中名称", "NENDO='" & strYear & "' AND 区分=2 AND CD='" & SqlQuoteText(enddata.Trim) & "'")) & "'"
                             Else
                                 sSql = sSql & ",J0010 = ''"
                             End If

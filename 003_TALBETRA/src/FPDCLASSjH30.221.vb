@@ -79,7 +79,7 @@ Partial Public Class FPDCLASSjH30
                             '補正状況欄CD（枝番）
                             sqlstr &= ",J0004 = '" & (If(G補正状況欄.Trim <> "", G補正状況欄.Substring(4, 2).Trim, "")) & "'"
                             If 年度.Trim <> "" And G補正状況欄.Trim <> "" Then
-                                sqlstr &= ",J0010 = '" & Refer("附表事業名", "中名称", "NENDO='" & Gnendo & "' AND 区分=2 AND CD='" & G補正状況欄 & "'") & "'"   '中名称　取得
+                                sqlstr &= ",J0010 = '" & Refer("附表事業名", "中名称", "NENDO='" & Gnendo & "' AND 区分=2 AND CD='" & G補正状況欄.Trim & "'") & "'"   '中名称　取得
                             Else
                                 sqlstr &= ",J0010 = ''"    '中名称　ブランク
                             End If

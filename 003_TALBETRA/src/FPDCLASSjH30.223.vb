@@ -87,7 +87,7 @@ Partial Public Class FPDCLASSjH30
                             strSQL += ",J0004 = " & "'" & SqlText08021FZ(If(wkJ類型.Trim <> "", wkJ類型.Substring(4, 2).Trim, "")) & "'"
                             'J0010
                             If strサービス実施年月.Trim <> "" And wkJ類型.Trim <> "" Then
-                                strSQL += ",J0010 = " & "'" & SqlText08021FZ(Convert.ToString(Refer("附表事業名", "中名称", "NENDO='" & str年度 & "' AND 区分=2 AND CD='" & SqlText08021FZ(wkJ類型) & "'"))) & "'"
+                                strSQL += ",J0010 = " & "'" & SqlText08021FZ(Convert.ToString(Refer("附表事業名", "中名称", "NENDO='" & str年度 & "' AND 区分=2 AND CD='" & SqlText08021FZ(wkJ類型.Trim) & "'"))) & "'"
                             Else
                                 strSQL += ",J0010 = " & "''"
                             End If

@@ -112,7 +112,7 @@ Partial Public Class FPDCLASSjH30
                             ' J0010 is stored as an empty string.
                             If WORK年度.Trim <> "" And WK給付ｻｰﾋﾞｽの種類及び内容.Trim <> "" Then
                                 wheresql += ",J0010 = '" & QuoteSqlText3(Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" _
-                                 & QuoteSqlText3(WK給付ｻｰﾋﾞｽの種類及び内容) & "'")) & "'"                                                                         '0010
+                                 & QuoteSqlText3(WK給付ｻｰﾋﾞｽの種類及び内容.Trim) & "'")) & "'"                                                                         '0010
                             Else
                                 wheresql += ",J0010 = ''"                                                                                                 '0010
                             End If

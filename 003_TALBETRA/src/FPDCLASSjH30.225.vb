@@ -62,7 +62,7 @@ Partial Public Class FPDCLASSjH30
                             strSQL = strSQL & ",J0003 = '" & SqlStr(If(str検診７.Trim <> "", str検診７.Substring(2, 2).Trim, "")) & "'"
                             strSQL = strSQL & ",J0004 = '" & SqlStr(If(str検診７.Trim <> "", str検診７.Substring(4, 2).Trim, "")) & "'"
                             If 年度.Trim <> "" And str検診７.Trim <> "" Then
-                                strSQL = strSQL & ",J0010 = '" & SqlStr(Refer("附表事業名", "中名称", "NENDO='" & str年度 & "' AND 区分=2 AND CD='" & SqlStr(str検診７) & "'")) & "'"
+                                strSQL = strSQL & ",J0010 = '" & SqlStr(Refer("附表事業名", "中名称", "NENDO='" & str年度 & "' AND 区分=2 AND CD='" & SqlStr(str検診７.Trim) & "'")) & "'"
                             Else
                                 strSQL = strSQL & ",J0010 = ''"
                             End If

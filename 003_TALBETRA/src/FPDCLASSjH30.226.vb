@@ -145,7 +145,7 @@ Partial Public Class FPDCLASSjH30
                             If w年度.Trim() <> "" And mj.Trim() <> "" Then
                                 ' The business name is looked up by date, 区分=2 and the code. A
                                 ' blank code stores an empty name.
-                                sql += ",J0010 = '" & SqlQuoteFZ14(Refer("附表事業名", "中名称", "NENDO='" & w日付 & "' AND 区分=2" & " AND CD='" & SqlQuoteFZ14(mj) & "'")) & "'"
+                                sql += ",J0010 = '" & SqlQuoteFZ14(Refer("附表事業名", "中名称", "NENDO='" & w日付 & "' AND 区分=2" & " AND CD='" & SqlQuoteFZ14(mj.Trim()) & "'")) & "'"
                             Else
                                 sql += ",J0010 = ''"
                             End If

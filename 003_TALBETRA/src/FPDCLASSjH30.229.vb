@@ -163,7 +163,7 @@ Partial Public Class FPDCLASSjH30
                             SQLSTRING += ",J0003 = '" & QuoteSqlText(If(i定義.Trim <> "", i定義.Substring(2, 2).Trim, "")) & "'"
                             SQLSTRING += ",J0004 = '" & QuoteSqlText(If(i定義.Trim <> "", i定義.Substring(4, 2).Trim, "")) & "'"
                             If i年度.Trim <> "" And i定義.Trim <> "" Then
-                                SQLSTRING += ",J0010 = '" & QuoteSqlText(Refer("附表事業名", "中名称", "NENDO='" & dt年度 & "'" & " AND 区分=2 AND CD='" & QuoteSqlText(i定義) & "'")) & "'"
+                                SQLSTRING += ",J0010 = '" & QuoteSqlText(Refer("附表事業名", "中名称", "NENDO='" & dt年度 & "'" & " AND 区分=2 AND CD='" & QuoteSqlText(i定義.Trim) & "'")) & "'"
                             Else
                                 SQLSTRING += ",J0010 = ''"
                             End If

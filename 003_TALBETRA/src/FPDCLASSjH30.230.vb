@@ -137,7 +137,7 @@ Partial Public Class FPDCLASSjH30
                                 ' Prefixing String.Empty turns a Nothing result from Refer into
                                 ' "", so a missing name is stored as an empty string. The lookup
                                 ' uses the same date text as NENDO, with 区分=2.
-                                SqlM = SqlM & ",J0010 = '" & (String.Empty & Refer("附表事業名", "中名称", "NENDO='" & d集計単位 & "' AND 区分=2 AND CD='" & w中項目CD.Replace("'", "''") & "'")).Replace("'", "''") & "'"
+                                SqlM = SqlM & ",J0010 = '" & (String.Empty & Refer("附表事業名", "中名称", "NENDO='" & d集計単位 & "' AND 区分=2 AND CD='" & w中項目CD.Trim.Replace("'", "''") & "'")).Replace("'", "''") & "'"
                             Else
                                 SqlM = SqlM & ",J0010 = ''"
                             End If
@@ -275,7 +275,7 @@ Partial Public Class FPDCLASSjH30
                                 SqlM = SqlM & ",'" & If(w中項目CD2.Trim <> "", w中項目CD2.Substring(4, 2).Trim.Replace("'", "''"), "") & "'"
 
                                 If g集計単位.Trim <> "" And w中項目CD2.Trim <> "" Then
-                                    ' Unlike the UPDATE, the code is trimmed before the name
+                                    ' As in the UPDATE, the code is trimmed before the name
                                     ' lookup here.
                                     SqlM = SqlM & ", '" & (String.Empty & Refer("附表事業名", "中名称", "NENDO='" & d集計単位 & "' AND 区分=2 AND CD='" & w中項目CD2.Trim.Replace("'", "''") & "'")).Replace("'", "''") & "'"
                                 Else

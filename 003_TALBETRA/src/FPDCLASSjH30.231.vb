@@ -101,7 +101,7 @@ Partial Public Class FPDCLASSjH30
                                 If ws年月.Trim <> "" And w単位.Trim <> "" Then
                                     ' Prefixing "" turns a Nothing lookup result into an empty
                                     ' name.
-                                    WW番号 &= ",J0010 = '" & ("" & Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & w単位.Replace("'", "''") & "'")).Replace("'", "''") & "'"
+                                    WW番号 &= ",J0010 = '" & ("" & Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & w単位.Trim.Replace("'", "''") & "'")).Replace("'", "''") & "'"
                                 Else
                                     WW番号 &= ",J0010 = ''"
                                 End If

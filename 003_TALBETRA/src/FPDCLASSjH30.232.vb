@@ -100,7 +100,7 @@ Partial Public Class FPDCLASSjH30
                             SqlStr += ",J0004 = '" & QuoteSqlText4(If(w事業.Trim <> "", w事業.Substring(4, 2).Trim, "")) & "'"
                             'dbJICSの附表事業名マスタの名称をセット                     'add 2018/02/02
                             If wNeng2.Trim <> "" And w事業.Trim <> "" Then
-                                SqlStr += ",J0010 = '" & QuoteSqlText4(Refer("附表事業名", "中名称", "NENDO='" & wNeng & "' AND 区分=2 AND CD='" & QuoteSqlText4(w事業) & "'")) & "'"
+                                SqlStr += ",J0010 = '" & QuoteSqlText4(Refer("附表事業名", "中名称", "NENDO='" & wNeng & "' AND 区分=2 AND CD='" & QuoteSqlText4(w事業.Trim) & "'")) & "'"
                             Else
                                 SqlStr += ",J0010 = ''"
                             End If

@@ -140,7 +140,7 @@ Partial Public Class FPDCLASSjH30
                             strsql &= ",J0003 = '" & EscapeSqlText(If(別紙番号ＣＤ.Trim <> "", 別紙番号ＣＤ.Substring(2, 2).Trim, "")) & "'"
                             strsql &= ",J0004 = '" & EscapeSqlText(If(別紙番号ＣＤ.Trim <> "", 別紙番号ＣＤ.Substring(4, 2).Trim, "")) & "'"
                             If 年度.Trim <> "" And 別紙番号ＣＤ.Trim <> "" Then
-                                strsql &= ",J0010 = '" & EscapeSqlText(Refer("附表事業名", "中名称", "NENDO='" & s年度 & "'" & " AND 区分=2 AND CD='" & EscapeSqlText(別紙番号ＣＤ) & "'")) & "'"
+                                strsql &= ",J0010 = '" & EscapeSqlText(Refer("附表事業名", "中名称", "NENDO='" & s年度 & "'" & " AND 区分=2 AND CD='" & EscapeSqlText(別紙番号ＣＤ.Trim) & "'")) & "'"
                             Else
                                 strsql &= ",J0010 = ''"
                             End If

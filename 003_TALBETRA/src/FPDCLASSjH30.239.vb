@@ -58,7 +58,7 @@ Partial Public Class FPDCLASSjH30
                             SQL = SQL & ",J0003 = '" & If(J0001.Trim <> "", J0001.Substring(2, 2).Trim, "") & "'" '件数ｻﾌｨｯｸｽ
                             SQL = SQL & ",J0004 = '" & If(J0001.Trim <> "", J0001.Substring(4, 2).Trim, "") & "'" '件数コード
                             If nend.Trim <> "" And J0001.Trim <> "" Then
-                                SQL = SQL & ",J0010 = '" & Refer("附表事業名", "中名称", "NENDO='" & gNENDO & "' AND 区分=2 AND CD='" & J0001 & "'") & "'" '事業名
+                                SQL = SQL & ",J0010 = '" & Refer("附表事業名", "中名称", "NENDO='" & gNENDO & "' AND 区分=2 AND CD='" & J0001.Trim & "'") & "'" '事業名
                             Else
                                 SQL = SQL & ",J0010 = ''" '事業名
                             End If

@@ -74,7 +74,7 @@ Partial Public Class FPDCLASSjH30
                             sCMD = sCMD & ",J0003 = '" & SqlLiteral(If(J0001.Trim <> "", J0001.Substring(2, 2).Trim, "")) & "'"
                             sCMD = sCMD & ",J0004 = '" & SqlLiteral(If(J0001.Trim <> "", J0001.Substring(4, 2).Trim, "")) & "'"
                             If wNENDO.Trim <> "" And J0001.Trim <> "" Then
-                                sCMD = sCMD & ",J0010 = '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & wNENDO & "' AND 区分=2 AND CD='" & SqlLiteral(J0001) & "'")) & "'"
+                                sCMD = sCMD & ",J0010 = '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & wNENDO & "' AND 区分=2 AND CD='" & SqlLiteral(J0001.Trim) & "'")) & "'"
                             Else
                                 sCMD = sCMD & ",J0010 = ''"
                             End If

@@ -79,7 +79,7 @@ Partial Public Class FPDCLASSjH30
                             ' The business name for J0010 is looked up by year and code. It stays
                             ' empty when the code is blank.
                             If wH1Y.Trim <> "" And wJ0011.Trim <> "" Then
-                                wSQL += ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & wJ0011.Replace("'", "''") & "'"), "'", "''") & "'"
+                                wSQL += ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & wJ0011.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 wSQL += ",J0010 = ''"
                             End If

@@ -69,7 +69,7 @@ Partial Public Class FPDCLASSjH30
                             If bufNendo.Trim <> "" And bufJIGYO.Trim <> "" Then
                                 ' The name comes from 附表事業名 for the same year with 区分=2. A blank
                                 ' code leaves J0010 empty.
-                                z &= ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & bufJISY08032F11Nendo & "' AND 区分=2 AND CD='" & Replace(bufJIGYO, "'", "''") & "'"), "'", "''") & "'" '事業名称
+                                z &= ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & bufJISY08032F11Nendo & "' AND 区分=2 AND CD='" & Replace(bufJIGYO.Trim(), "'", "''") & "'"), "'", "''") & "'" '事業名称
                             Else
                                 z &= ",J0010 = ''" '事業名称
                             End If

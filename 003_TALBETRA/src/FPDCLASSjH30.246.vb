@@ -87,7 +87,7 @@ Partial Public Class FPDCLASSjH30
                             strSQL += ",J0003 = '" & QuoteSqlText((If(w事業区分CD.Trim <> "", w事業区分CD.Substring(2, 2).Trim, ""))) & "'" '事業区分
                             strSQL += ",J0004 = '" & QuoteSqlText((If(w事業区分CD.Trim <> "", w事業区分CD.Substring(4, 2).Trim, ""))) & "'" '事業区分
                             If w年月日.Trim <> "" And w事業区分CD.Trim <> "" Then
-                                strSQL += ",J0010 = '" & QuoteSqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & QuoteSqlText(w事業区分CD) & "'")) & "'" '事業区分
+                                strSQL += ",J0010 = '" & QuoteSqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & QuoteSqlText(w事業区分CD.Trim()) & "'")) & "'" '事業区分
                             Else
                                 strSQL += ",J0010 = " & "''"
                             End If

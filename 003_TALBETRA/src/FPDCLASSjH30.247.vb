@@ -128,7 +128,7 @@ Partial Public Class FPDCLASSjH30
                             SQL = SQL + ",J0003 = '" & EscY08032F14Literal(If(市町村番号.Trim <> "", 市町村番号.Substring(2, 2).Trim, "")) & "'"
                             SQL = SQL + ",J0004 = '" & EscY08032F14Literal(If(市町村番号.Trim <> "", 市町村番号.Substring(4, 2).Trim, "")) & "'"
                             If wksCD.Trim <> "" And 市町村番号.Trim <> "" Then
-                                SQL = SQL + ",J0010 = '" & EscY08032F14Literal(Refer("附表事業名", "中名称", "NENDO='" & wsk年度 & "' AND 区分=2 AND CD='" & EscY08032F14Literal(市町村番号) & "'")) & "'"
+                                SQL = SQL + ",J0010 = '" & EscY08032F14Literal(Refer("附表事業名", "中名称", "NENDO='" & wsk年度 & "' AND 区分=2 AND CD='" & EscY08032F14Literal(市町村番号.Trim) & "'")) & "'"
                             Else
                                 SQL = SQL + ",J0010 = ''"
                             End If

@@ -83,7 +83,7 @@ Partial Public Class FPDCLASSjH30
                             sql_str &= ",J0003 = '" & EscSqlStr0804(If(dATAI.Trim <> "", dATAI.Substring(2, 2).Trim, "")) & "'"
                             sql_str &= ",J0004 = '" & EscSqlStr0804(If(dATAI.Trim <> "", dATAI.Substring(4, 2).Trim, "")) & "'"
                             If nendo.Trim <> "" And dATAI.Trim <> "" Then
-                                sql_str &= ",J0010 = '" & EscSqlStr0804(Refer("附表事業名", "中名称", "NENDO='" & dNendo & "' AND 区分=2 AND CD='" & EscSqlStr0804(dATAI) & "'")) & "'"
+                                sql_str &= ",J0010 = '" & EscSqlStr0804(Refer("附表事業名", "中名称", "NENDO='" & dNendo & "' AND 区分=2 AND CD='" & EscSqlStr0804(dATAI.Trim) & "'")) & "'"
                             Else
                                 sql_str &= ",J0010 = ''"
                             End If

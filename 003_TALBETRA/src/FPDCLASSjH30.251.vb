@@ -149,7 +149,7 @@ Partial Public Class FPDCLASSjH30
                                 ' The program name is the 中名称 of the 附表事業名 row with the same year,
                                 ' 区分=2 and this code. Quotes in the result are doubled before it
                                 ' goes into the SQL text.
-                                sql = sql & ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wkYMD & "' AND 区分=2 AND CD='" & Replace(wkKEY0, "'", "''") & "'"), "'", "''") & "'"
+                                sql = sql & ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wkYMD & "' AND 区分=2 AND CD='" & Replace(wkKEY0.Trim, "'", "''") & "'"), "'", "''") & "'"
                             Else
                                 sql = sql & ",J0010 = ''"
                             End If

@@ -77,7 +77,7 @@ Partial Public Class FPDCLASSjH30
                             If yymm.Trim <> "" And HSNM.Trim <> "" Then
                                 ' J0010 takes 中名称 from 附表事業名 for this year with 区分=2 and CD equal
                                 ' to HSNM. A blank HSNM leaves J0010 empty.
-                                s += ",J0010 = '" + Replace(Refer("附表事業名", "中名称", "NENDO='" & gNENDO & "' AND 区分=2 AND CD='" & HSNM.Replace("'", "''") & "'"), "'", "''") + "'"
+                                s += ",J0010 = '" + Replace(Refer("附表事業名", "中名称", "NENDO='" & gNENDO & "' AND 区分=2 AND CD='" & HSNM.Trim.Replace("'", "''") & "'"), "'", "''") + "'"
                             Else
                                 s += ",J0010 = ''"
                             End If

@@ -92,7 +92,7 @@ Partial Public Class FPDCLASSjH30
                             If wrYear.Trim <> "" And wrField_DIV.Trim <> "" Then
                                 ' Appending "" turns a missing name into an empty string, so a
                                 ' code with no entry for that year gives an empty J0010.
-                                sql = sql & ",J0010 = '" & (Refer("附表事業名", "中名称", "NENDO='" & wrNENDO & "' AND 区分=2 AND CD='" & wrField_DIV.Replace("'", "''") & "'") & "").Replace("'", "''") & "'"
+                                sql = sql & ",J0010 = '" & (Refer("附表事業名", "中名称", "NENDO='" & wrNENDO & "' AND 区分=2 AND CD='" & wrField_DIV.Trim.Replace("'", "''") & "'") & "").Replace("'", "''") & "'"
                             Else
                                 sql = sql & ",J0010 = ''"
                             End If

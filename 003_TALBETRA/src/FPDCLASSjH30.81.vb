@@ -105,7 +105,7 @@ Partial Public Class FPDCLASSjH30
                             RSSQL = RSSQL & ",J0003 = '" & SqlText(If(事業名.Trim <> "", 事業名.Substring(2, 2).Trim, "")) & "'"
                             RSSQL = RSSQL & ",J0004 = '" & SqlText(If(事業名.Trim <> "", 事業名.Substring(4, 2).Trim, "")) & "'"
                             If チェックキー年度.Trim <> "" And 事業名.Trim <> "" Then
-                                RSSQL = RSSQL & ",J0010 = '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & yukou & "' AND 区分=2 AND CD='" & SqlText(事業名) & "'")) & "'"
+                                RSSQL = RSSQL & ",J0010 = '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & yukou & "' AND 区分=2 AND CD='" & SqlText(事業名.Trim) & "'")) & "'"
                             Else
                                 RSSQL = RSSQL & ",J0010 = ''"
                             End If

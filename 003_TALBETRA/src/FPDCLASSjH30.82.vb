@@ -121,7 +121,7 @@ Partial Public Class FPDCLASSjH30
                             ' f0001 is always eight characters here, so only a blank code leads to
                             ' an empty name.
                             If f0001.Trim <> "" And SM事業CD.Trim <> "" Then
-                                SQLSTR &= ",J0010 = '" & Replace(CStr(Refer("附表事業名", "中名称", "NENDO='" & ff0001 & "' AND 区分=2 AND CD='" & SM事業CD.Replace("'", "''") & "'")), "'", "''") & "'"
+                                SQLSTR &= ",J0010 = '" & Replace(CStr(Refer("附表事業名", "中名称", "NENDO='" & ff0001 & "' AND 区分=2 AND CD='" & SM事業CD.Trim.Replace("'", "''") & "'")), "'", "''") & "'"
                             Else
                                 SQLSTR &= ",J0010 = ''"
                             End If

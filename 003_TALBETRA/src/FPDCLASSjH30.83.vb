@@ -75,7 +75,7 @@ Partial Public Class FPDCLASSjH30
                             SqlWrk &= ",J0004 = '" & If(J0001.Trim <> "", J0001.Substring(4, 2).Trim, "") & "'"
 
                             If WDATE1.Trim <> "" And J0001.Trim <> "" Then
-                                SqlWrk &= ",J0010 = '" & Refer("附表事業名", "中名称", "NENDO='" & NENDO01 & "' AND 区分=2 AND CD='" & J0001 & "'") & "'"
+                                SqlWrk &= ",J0010 = '" & Refer("附表事業名", "中名称", "NENDO='" & NENDO01 & "' AND 区分=2 AND CD='" & J0001.Trim & "'") & "'"
                             Else
                                 SqlWrk &= ",J0010 = ''"
                             End If

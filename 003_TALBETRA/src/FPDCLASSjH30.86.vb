@@ -115,7 +115,7 @@ Partial Public Class FPDCLASSjH30
                             sql &= ",J0004 = '" & If(J0004.Trim <> "", J0004.Substring(4, 2).Trim, "") & "'"
 
                             If DUMMY.Trim <> "" And J0004.Trim <> "" Then
-                                sql &= ",J0010 = '" & Refer("附表事業名", "中名称", "NENDO='" & LDATE & "' AND 区分=2 AND CD='" & J0004 & "'") & "'"
+                                sql &= ",J0010 = '" & Refer("附表事業名", "中名称", "NENDO='" & LDATE & "' AND 区分=2 AND CD='" & J0004.Trim & "'") & "'"
                             Else
                                 sql &= ",J0010 = ''"
                             End If

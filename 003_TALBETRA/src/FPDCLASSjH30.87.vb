@@ -115,7 +115,7 @@ Partial Public Class FPDCLASSjH30
                             ' The name is looked up only for a non-blank 用途; otherwise J0010 is
                             ' set to an empty string.
                             If 日付.Trim <> "" And 用途.Trim <> "" Then
-                                SQL = SQL & ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & Replace(用途, "'", "''") & "'"), "'", "''") & "'"
+                                SQL = SQL & ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & Replace(用途.Trim, "'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SQL = SQL & ",J0010 = ''"
                             End If

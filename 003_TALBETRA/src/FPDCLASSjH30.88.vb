@@ -133,7 +133,7 @@ Partial Public Class FPDCLASSjH30
                             If wN_DATE.Trim <> "" And w事業名.Trim <> "" Then
                                 ' wN_DATE is never blank, so only the name decides whether the 中名称
                                 ' lookup runs. A blank name stores an empty J0010.
-                                strSQL += ",J0010 = " & "'" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNENDO & "' AND 区分=" & 2 & " AND CD='" & Replace(w事業名, "'", "''") & "'"), "'", "''") & "'"
+                                strSQL += ",J0010 = " & "'" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNENDO & "' AND 区分=" & 2 & " AND CD='" & Replace(w事業名.Trim, "'", "''") & "'"), "'", "''") & "'"
                             Else
                                 strSQL += ",J0010 = " & "''"
                             End If

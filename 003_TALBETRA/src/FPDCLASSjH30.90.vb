@@ -87,7 +87,7 @@ Partial Public Class FPDCLASSjH30
                             swEffDat = swEffDat & ",J0004 = '" & SqlLiteralText(If(wCode.Trim <> "", wCode.Substring(4, 2).Trim, "")) & "'"
 
                             If NENDOx.Trim <> "" And wCode.Trim <> "" Then
-                                swEffDat = swEffDat & ",J0010 = '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & Jij & "' AND 区分=2 AND CD='" & SqlLiteralText(wCode) & "'")) & "'"
+                                swEffDat = swEffDat & ",J0010 = '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & Jij & "' AND 区分=2 AND CD='" & SqlLiteralText(wCode.Trim) & "'")) & "'"
                             Else
                                 swEffDat = swEffDat & ",J0010 = ''"
                             End If

@@ -48,7 +48,7 @@ Partial Public Class FPDCLASSjH30
                             str = str + ",J0003 = '" + SqlLiteralText(If(_DIV.Trim <> "", _DIV.Substring(2, 2).Trim, "")) + "'"
                             str = str + ",J0004 = '" + SqlLiteralText(If(_DIV.Trim <> "", _DIV.Substring(4, 2).Trim, "")) + "'"
                             If gDD.Trim <> "" And _DIV.Trim <> "" Then
-                                str = str + ",J0010 = '" + SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" + gDate + "' AND 区分=2 AND CD='" + SqlLiteralText(_DIV) + "'")) + "'"
+                                str = str + ",J0010 = '" + SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" + gDate + "' AND 区分=2 AND CD='" + SqlLiteralText(_DIV.Trim) + "'")) + "'"
                             Else
                                 str = str + ",J0010 = ''"
                             End If

@@ -243,7 +243,7 @@ Partial Public Class FPDCLASSjH30
                             ' text, 区分=2 and the division code. It is left empty when the code is
                             ' blank.
                             If wNENDO3.Trim <> "" And w処遇終了月.Trim <> "" Then
-                                sSQLs = sSQLs & ",J0010 = '" & QuoteSqlText(Refer("附表事業名", "中名称", "NENDO='" & wNENDO4 & "' AND 区分=2 AND CD='" & QuoteSqlText(w処遇終了月) & "'")) & "'"
+                                sSQLs = sSQLs & ",J0010 = '" & QuoteSqlText(Refer("附表事業名", "中名称", "NENDO='" & wNENDO4 & "' AND 区分=2 AND CD='" & QuoteSqlText(w処遇終了月.Trim) & "'")) & "'"
                             Else
                                 sSQLs = sSQLs & ",J0010 = ''"
                             End If

@@ -132,7 +132,7 @@ Partial Public Class FPDCLASSjH30
                             If strTEMPNENDO.Trim <> "" And CODE_BUF.Trim <> "" Then
                                 ' The name comes from 附表事業名 for this year with 区分=2 and the
                                 ' full code as CD.
-                                SQLtext &= ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & strNENDO & "' AND 区分=2 AND CD='" & CODE_BUF.Replace("'", "''") & "'"), "'", "''") & "'"
+                                SQLtext &= ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & strNENDO & "' AND 区分=2 AND CD='" & CODE_BUF.Trim().Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SQLtext &= ",J0010 = ''"
                             End If

@@ -77,7 +77,7 @@ Partial Public Class FPDCLASSjH30
                                 SQL = SQL + ",J0003 = '" + SqlStr(If(KNo.Trim <> "", KNo.Substring(2, 2).Trim, "")) + "'"
                                 SQL = SQL + ",J0004 = '" + SqlStr(If(KNo.Trim <> "", KNo.Substring(4, 2).Trim, "")) + "'"
                                 If YYMMDD.Trim <> "" And KNo.Trim <> "" Then
-                                    SQL = SQL + ",J0010 = '" + SqlStr(Refer("附表事業名", "中名称", "NENDO='" + 年度 + "' AND 区分=2 AND CD='" + SqlStr(KNo) + "'")) + "'"
+                                    SQL = SQL + ",J0010 = '" + SqlStr(Refer("附表事業名", "中名称", "NENDO='" + 年度 + "' AND 区分=2 AND CD='" + SqlStr(KNo.Trim) + "'")) + "'"
                                 Else
                                     SQL = SQL + ",J0010 = ''"
                                 End If

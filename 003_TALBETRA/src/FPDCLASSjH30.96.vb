@@ -106,7 +106,7 @@ Partial Public Class FPDCLASSjH30
                             '介護保険事業状況報告（市・広域）表10（附表）
                             If w西暦年月日.Trim <> "" And w事業名.Trim <> "" Then
                                 ﾜｰｸSQL = ﾜｰｸSQL & ",J0010 = '" & 引用符二重化(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" &
-                                                                   引用符二重化(w事業名) & "'")) & "'"
+                                                                   引用符二重化(w事業名.Trim) & "'")) & "'"
                             Else
                                 ﾜｰｸSQL = ﾜｰｸSQL & ",J0010 = ''"
                             End If

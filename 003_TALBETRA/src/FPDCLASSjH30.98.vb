@@ -77,7 +77,7 @@ Partial Public Class FPDCLASSjH30
                             ' w年度 always has eight characters at this point, so only a blank
                             ' service code takes the Else branch.
                             If w年度.Trim <> "" And w事業CD.Trim <> "" Then
-                                strSQL &= ",J0010 = '" & SqlQuoteText(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & SqlQuoteText(w事業CD) & "'")) & "'"
+                                strSQL &= ",J0010 = '" & SqlQuoteText(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & SqlQuoteText(w事業CD.Trim) & "'")) & "'"
                             Else
                                 strSQL &= ",J0010 = ''"
                             End If

@@ -187,7 +187,7 @@ Partial Public Class FPDCLASSjH30
 
                             '単位(略称)
                             If strNENDO.Trim <> "" And dd_grs1.Trim <> "" Then
-                                sql = sql & ",J0010 = '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & dd_key & "' AND 区分=2 AND CD='" & SqlText(dd_grs1) & "'")) & "'"                                   'dJ0010   単位名称
+                                sql = sql & ",J0010 = '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & dd_key & "' AND 区分=2 AND CD='" & SqlText(dd_grs1.Trim) & "'")) & "'"                                   'dJ0010   単位名称
                             Else
                                 sql = sql & ",J0010 = ''"
                             End If

@@ -172,7 +172,7 @@ Partial Public Class FPDCLASSjH30
                             ' The name is looked up by the year text, 区分 2 and the code. If Refer
                             ' returns Nothing, the trailing & "" turns it into an empty string
                             ' before quotes are doubled.
-                            wk = wk & ",J0010 = '" & (Refer("附表事業名", "中名称", "NENDO='" & b年月 & "' AND 区分=2 AND CD='" & wARH.Replace("'", "''") & "'") & "").Replace("'", "''") & "'"      '名称
+                            wk = wk & ",J0010 = '" & (Refer("附表事業名", "中名称", "NENDO='" & b年月 & "' AND 区分=2 AND CD='" & wARH.Trim.Replace("'", "''") & "'") & "").Replace("'", "''") & "'"      '名称
                         Else
                             wk = wk & ",J0010 = ''"                                              '名称
                         End If
@@ -372,8 +372,7 @@ Partial Public Class FPDCLASSjH30
                             wk = wk & ",'" & (If(wARH.Trim <> "", wARH.Substring(2, 2).Trim, "")).Replace("'", "''") & "'"      '利用圏域
                             wk = wk & ",'" & (If(wARH.Trim <> "", wARH.Substring(4, 2).Trim, "")).Replace("'", "''") & "'"      '市町村・保険者等
                             If bDATE.Trim <> "" And wARH.Trim <> "" Then
-                                ' This lookup uses the trimmed code, while the UPDATE path passes
-                                ' the code as it stands.
+                                ' This lookup uses the trimmed code, as the UPDATE path does.
                                 wk = wk & ", '" & (Refer("附表事業名", "中名称", "NENDO='" & b年月 & "' AND 区分=2 AND CD='" & wARH.Trim.Replace("'", "''") & "'") & "").Replace("'", "''") & "'"      '名称
                             Else
                                 wk = wk & ",''"                                              '名称
