@@ -281,12 +281,10 @@ Partial Public Class FPDCLASSjH30
                 ' the new rows land at 5 to 7.
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + sYOTEI)
             End If
-            ' This pass stops at the first empty line, while the counting pass skips blank lines.
-            ' Lines after a blank are therefore not loaded, and the rows reserved for them stay
-            ' Nothing.
+            ' Empty lines are skipped, including the one a final CRLF leaves.
             For i As Integer = 0 To CSVbuf.Length - 1
                 If CSVbuf(i) = "" Then
-                    Exit For
+                    Continue For
                 End If
                 cbuf = CSVbuf(i)
                 If cbuf.Substring(7, 2).Equals(pREC) Then
@@ -325,8 +323,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW2(19, eNDY + sTARTY) = cbuf.Substring(111, 1).TrimEnd
                 End If
             Next
-            ' True only if this pass added a row; matching lines that follow a blank line give
-            ' False.
+            ' True only if this pass added a row.
             If eNDY >= 0 Then
                 DJIY07F15 = True
             End If

@@ -40,8 +40,7 @@ Partial Public Class FPDCLASSjH30
 
             'レコード数を求める
             For i = 0 To wl.Length - 1
-                ' The count skips empty lines anywhere, while the store loop below stops at the
-                ' first one.
+                ' The count skips empty lines anywhere, as the store loop below does.
                 If wl(i) <> "" Then
                     ' Every non-empty line must be at least 9 characters long or Substring throws.
                     Dim w02 As String = wl(i).Substring(7, 2) '処理区分
@@ -71,9 +70,8 @@ Partial Public Class FPDCLASSjH30
             End If
 
             For i = 0 To wl.Length - 1
-                ' The first empty line ends the load. A file ending with CR LF gives an empty last
-                ' element here.
-                If wl(i) = "" Then Exit For
+                ' Empty lines are skipped, including the one a final CRLF leaves.
+                If wl(i) = "" Then Continue For
                 wd = wl(i)
                 Dim w02 As String = wd.Substring(7, 2) '処理区分
                 Select Case w02
@@ -178,7 +176,7 @@ Partial Public Class FPDCLASSjH30
                         Me.JISYFDW2(77, wn2 + wg02) = wd.Substring(989, 13).TrimEnd()
                 End Select
             Next
-            ' Stays False if no record was stored before the first empty line.
+            ' Stays False if no record was stored.
             If wn2 >= 0 Then DJIY0701F01 = True
         Catch ex As Exception
             ' Any exception returns False, including one from Substring on a short line. Columns
@@ -254,9 +252,8 @@ Partial Public Class FPDCLASSjH30
             End If
 
             For i = 0 To wl.Length - 1
-                ' As in DJIY0701F01, the first empty line ends the load while the count above
-                ' skips empty lines.
-                If wl(i) = "" Then Exit For
+                ' Empty lines are skipped, including the one a final CRLF leaves.
+                If wl(i) = "" Then Continue For
                 wd = wl(i)
                 Dim w02 As String = wd.Substring(7, 2) '処理区分
                 Select Case w02
@@ -352,7 +349,7 @@ Partial Public Class FPDCLASSjH30
                         Me.JISYFDW2(77, wn2 + wg02) = wd.Substring(976, 13).TrimEnd()
                 End Select
             Next
-            ' Stays False if no record was stored before the first empty line.
+            ' Stays False if no record was stored.
             If wn2 >= 0 Then DJIY0701F02 = True
         Catch ex As Exception
             ' Any exception returns False. Columns already added by the ReDim above remain in the

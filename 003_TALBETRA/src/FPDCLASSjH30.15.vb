@@ -68,10 +68,8 @@ Partial Public Class FPDCLASSjH30
             End If
 
             For ii = 0 To mySourceLst.Length - 1
-                ' The count above skips empty lines, but here the first empty line ends the loop,
-                ' so nothing after it is read. Split on vbCrLf leaves a trailing empty element
-                ' when the file ends with CRLF, and that element is what stops the loop.
-                If mySourceLst(ii) = "" Then Exit For
+                ' Empty lines are skipped, including the one a final CRLF leaves.
+                If mySourceLst(ii) = "" Then Continue For
                 mySource = mySourceLst(ii)
                 Dim sjisEnc As Encoding = Encoding.GetEncoding("Shift_JIS")
                 ' Encoding the decoded line back to Shift_JIS gives byte positions, so every
@@ -218,9 +216,8 @@ Partial Public Class FPDCLASSjH30
             End If
 
             For ii = 0 To mySourceLst.Length - 1
-                ' The first empty line ends the import, including the trailing element left by a
-                ' final CRLF.
-                If mySourceLst(ii) = "" Then Exit For
+                ' Empty lines are skipped, including the one a final CRLF leaves.
+                If mySourceLst(ii) = "" Then Continue For
                 mySource = mySourceLst(ii)
                 Dim sjisEnc As Encoding = Encoding.GetEncoding("Shift_JIS")
                 Dim bytestrSJIS As Byte() = sjisEnc.GetBytes(mySource)

@@ -311,9 +311,8 @@ Partial Public Class FPDCLASSjH30
 
             For i As Integer = 0 To ARY1.Length - 1
 
-                ' The first empty line ends the read. Columns reserved by the count but never
-                ' filled stay Nothing, and DJIY07026F13 stops at the first such column.
-                If ARY1(i) = "" Then Exit For
+                ' Empty lines are skipped, including the one a final CRLF leaves.
+                If ARY1(i) = "" Then Continue For
 
                 RDATA1 = ARY1(i)
 

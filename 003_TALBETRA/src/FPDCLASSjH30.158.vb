@@ -62,10 +62,9 @@ Partial Public Class FPDCLASSjH30
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + GYOS)
             End If
             For IXI As Integer = 0 To MEIS.Length - 1
-                ' A file ending in CR LF leaves a final empty element after the split, and that
-                ' element ends this pass.
+                ' Empty lines are skipped, including the one a final CRLF leaves.
                 If MEIS(IXI) = "" Then
-                    Exit For
+                    Continue For
                 End If
                 W_BUFF = MEIS(IXI)
                 Dim YYY3 As String = W_BUFF.Substring(7, 2)
@@ -180,7 +179,7 @@ Partial Public Class FPDCLASSjH30
             End If
             For IXI As Integer = 0 To MEIS.Length - 1
                 If MEIS(IXI) = "" Then
-                    Exit For
+                    Continue For
                 End If
                 W_BUFF = MEIS(IXI)
                 If W_BUFF.Substring(7, 2) = "03" Then
@@ -329,7 +328,7 @@ Partial Public Class FPDCLASSjH30
             End If
             For IXI As Integer = 0 To MEIS.Length - 1
                 If MEIS(IXI) = "" Then
-                    Exit For
+                    Continue For
                 End If
                 W_BUFF = MEIS(IXI)
                 Dim YYY3 As String = W_BUFF.Substring(7, 2)

@@ -63,10 +63,9 @@ Partial Public Class FPDCLASSjH30
             End If
 
             For i2 = 0 To tJI.Length - 1
-                ' Split leaves an empty last element when the file ends in CR+LF. Reading stops at
-                ' the first empty line, and nothing after it is stored.
+                ' Empty lines are skipped, including the one a final CRLF leaves.
                 If tJI(i2) = "" Then
-                    Exit For
+                    Continue For
                 End If
                 strREC = tJI(i2) '内容抽出
                 Dim rtype As String = strREC.Substring(7, 2)
@@ -190,10 +189,9 @@ Partial Public Class FPDCLASSjH30
             End If
 
             For i2 = 0 To tJI.Length - 1
-                ' The trailing empty element from Split ends the loop. So does any empty line
-                ' earlier in the file, and nothing after it is stored.
+                ' Empty lines are skipped, including the one a final CRLF leaves.
                 If tJI(i2) = "" Then
-                    Exit For
+                    Continue For
                 End If
                 strREC = tJI(i2) '内容抽出
                 Dim rtype As String = strREC.Substring(7, 2)

@@ -60,8 +60,8 @@ Partial Public Class FPDCLASSjH30
                 ReDim Preserve JISY05W3(200, JISY05W3.GetLength(1) - 1 + vcnt)
             End If
             For i As Integer = 0 To arre.Length - 1 Step 1
-                ' A file ending in CRLF gives a final empty element, and the loop stops there.
-                If arre(i) = "" Then Exit For
+                ' Empty lines are skipped, including the one a final CRLF leaves.
+                If arre(i) = "" Then Continue For
                 inp = arre(i)
                 Dim Encode As System.Text.Encoding = System.Text.Encoding.GetEncoding("Shift_JIS")
                 ' Reading with code page 932 and re-encoding with Shift_JIS gives back the file's
@@ -203,8 +203,8 @@ Partial Public Class FPDCLASSjH30
                 ReDim Preserve JISY05W4(200, JISY05W4.GetLength(1) - 1 + vcnt)
             End If
             For i As Integer = 0 To arre.Length - 1 Step 1
-                ' A trailing CRLF gives a final empty element, which ends the loop.
-                If arre(i) = "" Then Exit For
+                ' Empty lines are skipped, including the one a final CRLF leaves.
+                If arre(i) = "" Then Continue For
                 inp = arre(i)
                 Dim Encode As System.Text.Encoding = System.Text.Encoding.GetEncoding("Shift_JIS")
                 Dim sjisByte As Byte() = Encode.GetBytes(inp)

@@ -89,10 +89,8 @@ Partial Public Class FPDCLASSjH30
 
             'ファイルの最後まで
             For R As Integer = 0 To buff.Length - 1
-                ' The first empty line ends the scan, including the empty element left by a
-                ' trailing CR+LF. Lines after it are not stored, although the count above skipped
-                ' empty lines and went on.
-                If buff(R) = "" Then Exit For
+                ' Empty lines are skipped, including the one a final CRLF leaves.
+                If buff(R) = "" Then Continue For
 
                 buffRec = buff(R)
                 ' Substring positions count characters decoded from code page 932, not bytes. A
@@ -297,8 +295,8 @@ Partial Public Class FPDCLASSjH30
 
             'ファイルの最後まで
             For R As Integer = 0 To buff.Length - 1
-                ' The first empty line ends the scan, and lines after it are not stored.
-                If buff(R) = "" Then Exit For
+                ' Empty lines are skipped, including the one a final CRLF leaves.
+                If buff(R) = "" Then Continue For
 
                 buffRec = buff(R)
                 Dim RECID As String = buffRec.Substring(7, 2)
@@ -438,8 +436,8 @@ Partial Public Class FPDCLASSjH30
 
             'ファイルの最後まで
             For R As Integer = 0 To buff.Length - 1
-                ' The first empty line ends the scan, and lines after it are not stored.
-                If buff(R) = "" Then Exit For
+                ' Empty lines are skipped, including the one a final CRLF leaves.
+                If buff(R) = "" Then Continue For
 
                 buffRec = buff(R)
                 Dim RECID As String = buffRec.Substring(7, 2)

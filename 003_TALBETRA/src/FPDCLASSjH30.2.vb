@@ -39,9 +39,8 @@ Partial Public Class FPDCLASSjH30
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + dataAll.Length - 1)
             End If
             For 件数 = 0 To dataAll.Length - 1
-                ' Reading stops at the first empty line, so records after a blank line are
-                ' ignored.
-                If dataAll(件数) = "" Then Exit For
+                ' Empty lines are skipped, including the one a final CRLF leaves.
+                If dataAll(件数) = "" Then Continue For
                 dataLine = dataAll(件数)
                 Ｌ件数 = Ｌ件数 + 1
 
@@ -208,9 +207,7 @@ Partial Public Class FPDCLASSjH30
 
             '加算行数を調べる
             加算数 = 0
-            ' Every non-empty line is counted, even one after a blank line, but the read loop
-            ' below stops at the first blank line. Any columns left over stay Nothing, and that is
-            ' where DJIK04040B2 stops.
+            ' Every non-empty line is counted, and the read loop below skips blank lines.
             For 件数 = 0 To dataAll.Length - 1
                 If dataAll(件数) <> "" Then 加算数 = 加算数 + 1
             Next
@@ -234,7 +231,7 @@ Partial Public Class FPDCLASSjH30
                 ReDim Preserve JISK04BW1(200, JISK04BW1.GetLength(1) - 1 + 加算数)
             End If
             For 件数 = 0 To dataAll.Length - 1
-                If dataAll(件数) = "" Then Exit For
+                If dataAll(件数) = "" Then Continue For
                 dataLine = dataAll(件数)
                 Dim SjisEnc As System.Text.Encoding = System.Text.Encoding.GetEncoding("Shift_JIS")
                 ' The offsets below count Shift-JIS bytes, not characters, so a double-byte

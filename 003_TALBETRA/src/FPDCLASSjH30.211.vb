@@ -69,9 +69,8 @@ Partial Public Class FPDCLASSjH30
             End If
             For II As Integer = 0 To outDataBF.Length - 1
                 If outDataBF(II) = "" Then
-                    ' The fill ends at the first empty line, while the count above only skips
-                    ' empty lines.
-                    Exit For
+                    ' Empty lines are skipped, including the one a final CRLF leaves.
+                    Continue For
                 Else
                     pLine = outDataBF(II)
                 End If
@@ -237,13 +236,11 @@ Partial Public Class FPDCLASSjH30
             End If
             For II As Integer = 0 To outDataBF.Length - 1
                 If outDataBF(II) = "" Then
-                    Exit For
+                    Continue For
                 Else
                     pLine = outDataBF(II)
                 End If
                 Dim code As String = pLine.Substring(7, 2)
-                ' A line counted above but lying after an empty line is never reached, because the
-                ' loop has already exited.
                 If code = "02" Or code = "04" Then
                     ROW = ROW + 1
                     For I As Integer = 0 To JISYFDW2.GetLength(0) - 1

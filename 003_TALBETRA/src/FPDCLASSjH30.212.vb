@@ -75,10 +75,8 @@ Partial Public Class FPDCLASSjH30
 
             For r = 0 To F.Length - 1 Step 1
 
-                ' Stops at the first empty line, which is what Split returns after a trailing
-                ' CRLF. The counting pass skips blank lines but keeps going, so rows counted after
-                ' a blank line are allocated here and never filled.
-                If F(r) = "" Then Exit For
+                ' Empty lines are skipped, including the one a final CRLF leaves.
+                If F(r) = "" Then Continue For
                 LINE = F(r)
                 Select Case LINE.Substring(7, 2)
 
@@ -255,7 +253,7 @@ Partial Public Class FPDCLASSjH30
 
             For r = 0 To F.Length - 1 Step 1
 
-                If F(r) = "" Then Exit For
+                If F(r) = "" Then Continue For
                 LINE = F(r)
                 Select Case LINE.Substring(7, 2)
                     Case "05", "07"
@@ -412,7 +410,7 @@ Partial Public Class FPDCLASSjH30
 
             For r = 0 To F.Length - 1 Step 1
 
-                If F(r) = "" Then Exit For
+                If F(r) = "" Then Continue For
                 LINE = F(r)
                 Select Case LINE.Substring(7, 2)
                     Case "06", "08"

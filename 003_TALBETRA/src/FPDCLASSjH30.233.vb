@@ -277,13 +277,11 @@ Partial Public Class FPDCLASSjH30
             Dim iIns As Integer = -1
             sRW.Close()
             ' Lines are split on CR LF; the empty element left by a trailing line break is skipped
-            ' when counting and ends the storing loop.
+            ' when counting and when storing.
             sQ = Split(sCsv, vbNewLine)
             Dim iY As Integer = 0   '連合会提供データを証明区分でカット。01のデータ数を数える
-            ' Counting skips blank lines but the storing loop stops at the first blank one, so a
-            ' blank line inside the file leaves the rows reserved after it unfilled. Each
-            ' non-blank line needs at least 9 characters here, or the Substring throws and the
-            ' load returns False.
+            ' Counting and the storing loop both skip blank lines. Each non-blank line needs at
+            ' least 9 characters here, or the Substring throws and the load returns False.
             For i = LBound(sQ) To UBound(sQ)
                 If ("" & sQ(i)) <> "" Then
                     '証明区分
@@ -313,7 +311,7 @@ Partial Public Class FPDCLASSjH30
 
             For i = LBound(sQ) To UBound(sQ)
                 '初期処理
-                If ("" & sQ(i)) = "" Then Exit For
+                If ("" & sQ(i)) = "" Then Continue For
                 '②1行読込み
                 sR = sQ(i)
                 '③該当行の処理
@@ -416,8 +414,8 @@ Partial Public Class FPDCLASSjH30
                 End If
 
             Next
-            ' If lines were counted but none stored, e.g. the file starts with a blank line, the
-            ' result stays False even though the array has grown.
+            ' If lines were counted but none stored, the result stays False even though the array
+            ' has grown.
             If iIns >= 0 Then DJIY0802F01 = True
 
         Catch ex As Exception

@@ -55,11 +55,10 @@ Partial Public Class FPDCLASSjH30
                 ReDim Preserve JISYFDW2(200, (JISYFDW2.GetLength(1) - 1) + LL)
             End If
 
-            ' Unlike the counting pass, this pass stops at the first empty line. Matching lines
-            ' after it are not loaded, and their reserved rows stay Nothing.
+            ' Empty lines are skipped, as in the counting pass.
             For i10 As Integer = 0 To READTEXT.Length - 1
                 If READTEXT(i10) = "" Then
-                    Exit For
+                    Continue For
                 End If
                 LINEX = READTEXT(i10)
 
@@ -161,10 +160,10 @@ Partial Public Class FPDCLASSjH30
                 ReDim Preserve JISYFDW2(200, (JISYFDW2.GetLength(1) - 1) + LL)
             End If
 
-            ' Stops at the first empty line, so matching lines after a blank one are not loaded.
+            ' Empty lines are skipped, as in the counting pass.
             For i10 As Integer = 0 To READTEXT.Length - 1
                 If READTEXT(i10) = "" Then
-                    Exit For
+                    Continue For
                 End If
                 LINEX = READTEXT(i10)
 
@@ -326,10 +325,10 @@ Partial Public Class FPDCLASSjH30
                 ReDim Preserve JISYFDW2(200, (JISYFDW2.GetLength(1) - 1) + LL)
             End If
 
-            ' Stops at the first empty line, so matching lines after a blank one are not loaded.
+            ' Empty lines are skipped, as in the counting pass.
             For i10 As Integer = 0 To READTEXT.Length - 1
                 If READTEXT(i10) = "" Then
-                    Exit For
+                    Continue For
                 End If
                 LINEX = READTEXT(i10)
 

@@ -46,9 +46,8 @@ Partial Public Class FPDCLASSjH30
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + z)
             End If
             For n As Integer = 0 To tbuff.Length - 1
-                ' Filling stops at the first empty line. The empty element left after a final CRLF
-                ' ends the loop here.
-                If tbuff(n) = "" Then Exit For
+                ' Empty lines are skipped, including the one a final CRLF leaves.
+                If tbuff(n) = "" Then Continue For
                 w = tbuff(n)
                 Dim b As String = w.Substring(7, 2)
                 If b = "06" Or b = "08" Then
@@ -124,7 +123,7 @@ Partial Public Class FPDCLASSjH30
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + z)
             End If
             For n As Integer = 0 To tbuff.Length - 1
-                If tbuff(n) = "" Then Exit For
+                If tbuff(n) = "" Then Continue For
                 w = tbuff(n)
                 Dim b As String = w.Substring(7, 2)
                 If b = "01" Then
@@ -259,7 +258,7 @@ Partial Public Class FPDCLASSjH30
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + z)
             End If
             For n As Integer = 0 To tbuff.Length - 1
-                If tbuff(n) = "" Then Exit For
+                If tbuff(n) = "" Then Continue For
                 w = tbuff(n)
                 Dim b As String = w.Substring(7, 2)
                 If b = "02" Or b = "04" Then

@@ -69,11 +69,9 @@ Partial Public Class FPDCLASSjH30
 
 
             For i As Integer = 0 To inData.Length - 1
-                ' Parsing stops at the first empty line, normally the last element left by a
-                ' trailing CRLF. Columns reserved for matching lines after an inner blank line
-                ' stay Nothing.
+                ' Empty lines are skipped, including the one a final CRLF leaves.
                 If inData(i) = "" Then
-                    Exit For
+                    Continue For
                 End If
                 iW1 = inData(i)
                 If iW1.Substring(7, 2) = "03" Then
@@ -177,8 +175,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW2(77, cnt + dtst_idx) = iW1.Substring(976, 13).TrimEnd
                 End If
             Next
-            ' Stays False if the counting pass found records but parsing stopped at an empty line
-            ' before the first of them.
+            ' Stays False if no record was stored.
             If cnt >= 0 Then W_ret = True
 
         Catch ex As Exception
@@ -243,7 +240,7 @@ Partial Public Class FPDCLASSjH30
 
             For i As Integer = 0 To inData.Length - 1
                 If inData(i) = "" Then
-                    Exit For
+                    Continue For
                 End If
                 iW1 = inData(i)
                 Dim iW2 As String = iW1.Substring(7, 2)
@@ -400,7 +397,7 @@ Partial Public Class FPDCLASSjH30
 
             For i As Integer = 0 To inData.Length - 1
                 If inData(i) = "" Then
-                    Exit For
+                    Continue For
                 End If
                 iW1 = inData(i)
                 Dim iW2 As String = iW1.Substring(7, 2)

@@ -76,10 +76,8 @@ Partial Public Class FPDCLASSjH30
 
                 '各行取得
                 If WK(cnt) = "" Then
-                    ' Reading stops at the first empty line. Header records after it were counted
-                    ' and their columns reserved, but those columns stay Nothing. If the file
-                    ' begins with an empty line, nothing is filled and the function returns False.
-                    Exit For
+                    ' Empty lines are skipped, including the one a final CRLF leaves.
+                    Continue For
                 End If
 
                 BUF = WK(cnt)
@@ -296,9 +294,8 @@ Partial Public Class FPDCLASSjH30
 
                 '各行取得
                 If WK(cnt) = "" Then
-                    ' Reading stops at the first empty line. Records after it keep reserved
-                    ' columns that stay Nothing.
-                    Exit For
+                    ' Empty lines are skipped, including the one a final CRLF leaves.
+                    Continue For
                 End If
 
                 BUF = WK(cnt)

@@ -63,11 +63,10 @@ Partial Public Class FPDCLASSjH30
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + reccnt)
             End If
 
-            ' This pass stops at the first empty line, unlike the count pass, which skips empty
-            ' lines. The trailing empty string left by a final CRLF ends the loop here.
+            ' Empty lines are skipped, as in the count pass.
             For r As Integer = 0 To datastr.Length - 1
                 If datastr(r) = "" Then
-                    Exit For
+                    Continue For
                 End If
 
                 Dim RECORD As String = datastr(r)
@@ -163,8 +162,7 @@ Partial Public Class FPDCLASSjH30
                 End If
             Next
 
-            ' True only if this pass wrote at least one row. Because this pass stops at an empty
-            ' line, it can see fewer records than reccnt counted.
+            ' True only if this pass wrote at least one row.
             If endDRC >= 0 Then
                 DJIY0600103 = True
             End If
@@ -236,7 +234,7 @@ Partial Public Class FPDCLASSjH30
 
             For r As Integer = 0 To datastr.Length - 1
                 If datastr(r) = "" Then
-                    Exit For
+                    Continue For
                 End If
 
                 Dim RECORD As String = datastr(r)

@@ -67,10 +67,8 @@ Partial Public Class FPDCLASSjH30
             ' From here on, an exception returns False with the table already enlarged and partly
             ' filled.
             For j As Integer = 0 To CD.Length - 1
-                ' Unlike the count, filling stops at the first empty line, normally the one Split
-                ' yields after the final CRLF. Columns counted for records past an earlier empty
-                ' line are left as Nothing.
-                If CD(j) = "" Then Exit For
+                ' Empty lines are skipped, including the one a final CRLF leaves.
+                If CD(j) = "" Then Continue For
                 STR = CD(j)
                 Select Case STR.Substring(7, 2)
                     Case "05"
@@ -233,9 +231,8 @@ Partial Public Class FPDCLASSjH30
                 ReDim Preserve JISYFDW2(0 To 200, 0 To JISYFDW2.GetLength(1) - 1 + MAXCNT)
             End If
             For j As Integer = 0 To CD.Length - 1
-                ' Filling stops at the first empty line, so "06" records after an earlier empty
-                ' line keep unset columns.
-                If CD(j) = "" Then Exit For
+                ' Empty lines are skipped, including the one a final CRLF leaves.
+                If CD(j) = "" Then Continue For
                 STR = CD(j)
                 Select Case STR.Substring(7, 2)
                     Case "06"

@@ -29,8 +29,8 @@ Partial Public Class FPDCLASSjH30
             arrWk = Split(fl, vbCrLf)
 
             Dim ln As Integer = 0
-            ' This counts every non-empty line in the file, including lines after a blank one. The
-            ' count sets how many rows are reserved.
+            ' This counts every non-empty line in the file. The count sets how many rows are
+            ' reserved.
             For i As Integer = 0 To arrWk.Length - 1
                 If arrWk(i) <> "" Then
                     ln = ln + 1
@@ -51,8 +51,8 @@ Partial Public Class FPDCLASSjH30
             End If
 
             For i As Integer = 0 To arrWk.Length - 1
-                ' Reading stops at the first empty line, so any lines after it are not stored.
-                If arrWk(i) = "" Then Exit For
+                ' Empty lines are skipped, including the one a final CRLF leaves.
+                If arrWk(i) = "" Then Continue For
                 strWK = arrWk(i)
                 jw = jw + 1
 

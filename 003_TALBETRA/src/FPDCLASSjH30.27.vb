@@ -85,10 +85,9 @@ Partial Public Class FPDCLASSjH30
             '[3]市町村毎特例(JYFDIM07=	 "07" ) 取得 
             Dim LINE_D As String = ""
             For RC = 0 To aryLine1.Length - 1
-                ' The count pass skips empty lines, but this pass stops at the first one. Columns
-                ' reserved for "07" records after that point stay Nothing.
+                ' Empty lines are skipped, including the one a final CRLF leaves.
                 If aryLine1(RC) = "" Then
-                    Exit For
+                    Continue For
                 Else
                     LINE_D = aryLine1(RC)
                 End If

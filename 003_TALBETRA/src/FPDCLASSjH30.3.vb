@@ -78,10 +78,8 @@ Partial Public Class FPDCLASSjH30
                 'データ件数分繰り返し
                 For i As Integer = 0 To sLine.Length - 1
 
-                    ' The loop stops at the first empty line. Split leaves an empty last element
-                    ' when the file ends with CR LF. The count loop above skips empty lines
-                    ' instead of stopping at them.
-                    If sLine(i) = "" Then Exit For
+                    ' Empty lines are skipped, including the one a final CRLF leaves.
+                    If sLine(i) = "" Then Continue For
                     sLine2 = sLine(i)
 
                     ' SJIS⇒文字変換指定
@@ -256,7 +254,7 @@ Partial Public Class FPDCLASSjH30
                 'データ件数分繰り返し
                 For i As Integer = 0 To sLine.Length - 1
 
-                    If sLine(i) = "" Then Exit For
+                    If sLine(i) = "" Then Continue For
                     sLine2 = sLine(i)
 
                     ' SJIS⇒文字変換指定

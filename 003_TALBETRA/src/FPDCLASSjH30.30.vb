@@ -66,9 +66,8 @@ Partial Public Class FPDCLASSjH30
 
             For ix = 0 To InpDat.Length - 1
 
-                ' This pass stops at the first empty line, whereas the counting pass above skipped
-                ' empty lines and went on.
-                If InpDat(ix) = "" Then Exit For
+                ' Empty lines are skipped, including the one a final CRLF leaves.
+                If InpDat(ix) = "" Then Continue For
                 strBUF = InpDat(ix)
                 If strBUF.Substring(7, 2) = "01" Then
                     Y1 = Y1 + 1
@@ -229,7 +228,7 @@ Partial Public Class FPDCLASSjH30
 
             For ix = 0 To InpDat.Length - 1
 
-                If InpDat(ix) = "" Then Exit For
+                If InpDat(ix) = "" Then Continue For
                 strBUF = InpDat(ix)
                 If strBUF.Substring(7, 2) = "02" Then
                     Y1 = Y1 + 1

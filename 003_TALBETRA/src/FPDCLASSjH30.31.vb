@@ -9,7 +9,7 @@ Partial Public Class FPDCLASSjH30
     ''' already there. Fields sit in the first dimension (0 to 200) and records in the second,
     ''' because ReDim Preserve can only resize the last dimension. Returns True when the file holds
     ''' no type 03 record or at least one was stored. Returns False when the file is missing, when
-    ''' no type 03 record comes before the first empty line, or when any step throws.
+    ''' no type 03 record was stored, or when any step throws.
     ''' </summary>
     Public Function DJIY06001Z03(ByVal gFILE As String) As Boolean
         DJIY06001Z03 = False
@@ -72,10 +72,9 @@ Partial Public Class FPDCLASSjH30
             End If
 
             For xx = 0 To VDATA.Length - 1
-                ' Unlike the count above, this pass stops at the first empty line. Type 03 records
-                ' after it are not stored, and their reserved columns keep Nothing in every field.
+                ' Empty lines are skipped, including the one a final CRLF leaves.
                 If VDATA(xx) = "" Then
-                    Exit For
+                    Continue For
                 End If
                 VDATA1 = VDATA(xx)
 
@@ -167,8 +166,8 @@ Partial Public Class FPDCLASSjH30
                 End If
             Next
 
-            ' LineCount is still -1 when an empty line comes before every type 03 record, even
-            ' though the table was already grown.
+            ' LineCount is still -1 when no type 03 record was stored, even though the table was
+            ' already grown.
             If LineCount >= 0 Then
                 DJIY06001Z03 = True
             End If
@@ -244,10 +243,9 @@ Partial Public Class FPDCLASSjH30
             End If
 
             For xx = 0 To VDATA.Length - 1
-                ' This pass stops at the first empty line. Type 04 records after it keep Nothing
-                ' in their reserved columns.
+                ' Empty lines are skipped, including the one a final CRLF leaves.
                 If VDATA(xx) = "" Then
-                    Exit For
+                    Continue For
                 End If
                 VDATA1 = VDATA(xx)
 
@@ -322,7 +320,7 @@ Partial Public Class FPDCLASSjH30
                 End If
             Next
 
-            ' LineCount is still -1 when an empty line comes before every type 04 record.
+            ' LineCount is still -1 when no type 04 record was stored.
             If LineCount >= 0 Then
                 DJIY06001Z04 = True
             End If

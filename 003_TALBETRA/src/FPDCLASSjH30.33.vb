@@ -73,10 +73,8 @@ Partial Public Class FPDCLASSjH30
             For ii As Integer = 0 To aryLine.Length - 1
 
                 If aryLine(ii) = "" Then
-                    ' This pass stops at the first blank line, but the counting pass looks past
-                    ' blank lines. Columns reserved for matches after a blank line are left as
-                    ' Nothing.
-                    Exit For
+                    ' Empty lines are skipped, including the one a final CRLF leaves.
+                    Continue For
                 End If
 
                 sLine = aryLine(ii)
@@ -131,8 +129,8 @@ Partial Public Class FPDCLASSjH30
                 End If
             Next
 
-            ' If no matching line was filled, for example because a blank line came before all of
-            ' them, this falls through and returns False even though columns were added.
+            ' If no matching line was filled, this falls through and returns False even though
+            ' columns were added.
             If iLineFDW2 >= 0 Then
                 Return True
             End If
@@ -203,7 +201,7 @@ Partial Public Class FPDCLASSjH30
             For ii As Integer = 0 To aryLine.Length - 1
 
                 If aryLine(ii) = "" Then
-                    Exit For
+                    Continue For
                 End If
 
                 sLine = aryLine(ii)
@@ -331,7 +329,7 @@ Partial Public Class FPDCLASSjH30
             For ii As Integer = 0 To aryLine.Length - 1
 
                 If aryLine(ii) = "" Then
-                    Exit For
+                    Continue For
                 End If
 
                 sLine = aryLine(ii)
@@ -478,7 +476,7 @@ Partial Public Class FPDCLASSjH30
             For ii As Integer = 0 To aryLine.Length - 1
 
                 If aryLine(ii) = "" Then
-                    Exit For
+                    Continue For
                 End If
 
                 sLine = aryLine(ii)

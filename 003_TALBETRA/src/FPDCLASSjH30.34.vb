@@ -50,10 +50,9 @@ Partial Public Class FPDCLASSjH30
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + kensu)
             End If
             For ix As Integer = 0 To sFiles.Length - 1
-                ' This pass stops at the first empty line, while the counting pass skips empty
-                ' lines. Rows counted after a blank line are sized but not filled.
+                ' Empty lines are skipped, including the one a final CRLF leaves.
                 If sFiles(ix) = "" Then
-                    Exit For
+                    Continue For
                 End If
                 sData = sFiles(ix)
                 If sData.Substring(7, 2) = "05" Then
@@ -229,7 +228,7 @@ Partial Public Class FPDCLASSjH30
             End If
             For ix As Integer = 0 To sFiles.Length - 1
                 If sFiles(ix) = "" Then
-                    Exit For
+                    Continue For
                 End If
                 sData = sFiles(ix)
                 If sData.Substring(7, 2) = "06" Then

@@ -60,9 +60,8 @@ Partial Public Class FPDCLASSjH30
             End If
 
             For i As Integer = 0 To sLINES.Length - 1
-                ' This pass stops at the first empty line, while the count above skips empty lines
-                ' anywhere in the file.
-                If sLINES(i) = "" Then Exit For
+                ' Empty lines are skipped, including the one a final CRLF leaves.
+                If sLINES(i) = "" Then Continue For
                 sLINE = sLINES(i)
                 If sLINE.Substring(7, 2) = "01" Then
                     sW += 1
@@ -212,7 +211,7 @@ Partial Public Class FPDCLASSjH30
             End If
 
             For i As Integer = 0 To sLINES.Length - 1
-                If sLINES(i) = "" Then Exit For
+                If sLINES(i) = "" Then Continue For
                 sLINE = sLINES(i)
                 ' This test must match the same three codes as the count above. Otherwise the
                 ' column index runs past the space reserved, and the method returns False.

@@ -52,7 +52,7 @@ Partial Public Class FPDCLASSjH30
             Dim wRecCount As Integer = 0
             ' The text is split on CR LF only, so a file with bare LF endings becomes one long
             ' line. This pass counts matches so the table is grown once; empty lines are skipped
-            ' here but end the fill loop below.
+            ' here and in the fill loop below.
             For j As Integer = 0 To fileIN.Length - 1
                 If fileIN(j) <> "" Then
                     ' A non-empty line shorter than 9 characters throws here, and the method
@@ -91,9 +91,8 @@ Partial Public Class FPDCLASSjH30
             For j As Integer = 0 To fileIN.Length - 1
                 '終端マーク
                 If fileIN(j) = "" Then
-                    ' An empty line ends the read, which covers the empty element Split leaves
-                    ' after a final CR LF; lines after it are not read.
-                    Exit For
+                    ' Empty lines are skipped, including the one a final CRLF leaves.
+                    Continue For
                 Else
                     wTxtKMK = fileIN(j)
                     '１．種別が「０１」（対象者）を選択する。
@@ -169,8 +168,7 @@ Partial Public Class FPDCLASSjH30
                 End If
             Next
 
-            ' wSetCN stays -1 when an empty line comes before the first type 01 line, and the
-            ' result is then False.
+            ' wSetCN stays -1 when no type 01 line was stored, and the result is then False.
             If wSetCN >= 0 Then
                 DJIY0600401 = True
             End If
@@ -252,7 +250,7 @@ Partial Public Class FPDCLASSjH30
             For j As Integer = 0 To fileIN.Length - 1
                 '終端マーク
                 If fileIN(j) = "" Then
-                    Exit For
+                    Continue For
                 Else
                     wTxtKMK = fileIN(j)
                     '１．種別が「０２」（対象者）を選択する。

@@ -85,11 +85,9 @@ Partial Public Class FPDCLASSjH30
             'データの格納
             For ix = 0 To strS.Length - 1
 
-                ' Empty lines are expected only at the end of the file. The count pass skips empty
-                ' lines anywhere, but this pass stops at the first one, so rows reserved for
-                ' records after it stay Nothing.
+                ' Empty lines are skipped, including the one a final CRLF leaves.
                 If strS(ix) = "" Then ' データの終わり
-                    Exit For
+                    Continue For
                 End If
 
                 strRec = strS(ix)
@@ -247,7 +245,7 @@ Partial Public Class FPDCLASSjH30
             For ix = 0 To strS.Length - 1
 
                 If strS(ix) = "" Then ' データの終わり
-                    Exit For
+                    Continue For
                 End If
 
                 strRec = strS(ix)
@@ -397,7 +395,7 @@ Partial Public Class FPDCLASSjH30
             For ix = 0 To strS.Length - 1
 
                 If strS(ix) = "" Then ' データの終わり
-                    Exit For
+                    Continue For
                 End If
 
                 strRec = strS(ix)

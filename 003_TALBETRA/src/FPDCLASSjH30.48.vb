@@ -83,7 +83,7 @@ Partial Public Class FPDCLASSjH30
             For i As Integer = 0 To workSTR.Length - 1
                 '読込行データが空白なら
                 If workSTR(i) = "" Then
-                    Exit For
+                    Continue For
                 End If
 
                 '読み込んだ列データを取得
@@ -256,7 +256,7 @@ Partial Public Class FPDCLASSjH30
             For i As Integer = 0 To workSTR.Length - 1
                 '読込行データが空白なら
                 If workSTR(i) = "" Then
-                    Exit For
+                    Continue For
                 End If
 
                 '読み込んだ列データを取得
@@ -420,7 +420,7 @@ Partial Public Class FPDCLASSjH30
             For i As Integer = 0 To workSTR.Length - 1
                 '読込行データが空白なら
                 If workSTR(i) = "" Then
-                    Exit For
+                    Continue For
                 End If
 
                 '読み込んだ列データを取得

@@ -69,8 +69,8 @@ Partial Public Class FPDCLASSjH30
 
 
             For FC = 0 To BUFARR.Length - 1
-                ' Filling stops at the first empty line, such as the one left by a trailing CRLF.
-                If BUFARR(FC) = "" Then Exit For
+                ' Empty lines are skipped, including the one a final CRLF leaves.
+                If BUFARR(FC) = "" Then Continue For
                 BUFDATA = BUFARR(FC)
                 If BUFDATA.Substring(7, 2) = "01" Then
                     ' Starts at -1, so the first kept record lands at row ARRY2BOTTOM.
@@ -225,7 +225,7 @@ Partial Public Class FPDCLASSjH30
 
 
             For FC = 0 To BUFARR.Length - 1
-                If BUFARR(FC) = "" Then Exit For
+                If BUFARR(FC) = "" Then Continue For
                 BUFDATA = BUFARR(FC)
                 Dim KOMOKU As String = BUFDATA.Substring(7, 2)
                 If KOMOKU = "02" Or KOMOKU = "03" Then

@@ -81,8 +81,8 @@ Partial Public Class FPDCLASSjH30
 
             For i As Integer = 0 To wREC.Length - 1
 
-                ' Reading stops at the first empty line; later lines are not loaded.
-                If wREC(i) = "" Then Exit For
+                ' Empty lines are skipped, including the one a final CRLF leaves.
+                If wREC(i) = "" Then Continue For
 
                 w = wREC(i)
 

@@ -58,11 +58,10 @@ Partial Public Class FPDCLASSjH30
                 ReDim Preserve JISYFDW2(200, (JISYFDW2.GetLength(1) - 1) + cnt)
             End If
 
-            ' Unlike the count pass, this loop ends at the first empty line, normally the one left
-            ' by the final CRLF.
+            ' Empty lines are skipped, as in the count pass.
             For i As Integer = 0 To tArray.Length - 1
                 If tArray(i) = "" Then
-                    Exit For
+                    Continue For
                 Else
                     rstr = tArray(i)
                     Dim wkey As String = rstr.Substring(7, 2)
@@ -194,7 +193,7 @@ Partial Public Class FPDCLASSjH30
 
             For i As Integer = 0 To tArray.Length - 1
                 If tArray(i) = "" Then
-                    Exit For
+                    Continue For
                 Else
                     rstr = tArray(i)
                     Dim wkey As String = rstr.Substring(7, 2)
@@ -324,7 +323,7 @@ Partial Public Class FPDCLASSjH30
 
             For i As Integer = 0 To tArray.Length - 1
                 If tArray(i) = "" Then
-                    Exit For
+                    Continue For
                 Else
                     rstr = tArray(i)
                     Dim wkey As String = rstr.Substring(7, 2)

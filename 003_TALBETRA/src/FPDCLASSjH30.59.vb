@@ -61,9 +61,9 @@ Partial Public Class FPDCLASSjH30
             End If
 
             For i As Integer = 0 To s.Length - 1
-                ' The first empty line stops the copy, even if matching lines follow it.
+                ' Empty lines are skipped, including the one a final CRLF leaves.
                 If s(i) = "" Then
-                    Exit For
+                    Continue For
                 End If
                 r = s(i)
 
@@ -201,9 +201,9 @@ Partial Public Class FPDCLASSjH30
             End If
 
             For i As Integer = 0 To s.Length - 1
-                ' The first empty line stops the copy, even if matching lines follow it.
+                ' Empty lines are skipped, including the one a final CRLF leaves.
                 If s(i) = "" Then
-                    Exit For
+                    Continue For
                 End If
                 r = s(i)
                 Dim sKBN As String

@@ -76,10 +76,8 @@ Partial Public Class FPDCLASSjH30
 
                 'ブランクスキップ
                 If ReadRecord(rec) = "" Then
-                    ' The fill pass ends at the first blank line, such as the empty element Split
-                    ' leaves after a trailing CrLf. Records after a blank line are not read by
-                    ' this loop.
-                    Exit For
+                    ' Empty lines are skipped, including the one a final CRLF leaves.
+                    Continue For
                 Else
                     ReadLine = ReadRecord(rec)
 
@@ -192,9 +190,8 @@ Partial Public Class FPDCLASSjH30
 
             Next
 
-            ' True only when at least one matching record was filled. If the fill pass reached a
-            ' blank line before any matching record, the result is False, and the columns added
-            ' above stay in the table.
+            ' True only when at least one matching record was filled. Otherwise the result is
+            ' False, and the columns added above stay in the table.
             If rec_idx >= 0 Then
                 RtnVal = True
             End If
@@ -265,9 +262,8 @@ Partial Public Class FPDCLASSjH30
 
                 'ブランクスキップ
                 If ReadRecord(rec) = "" Then
-                    ' As in DJIY0603101, a blank line ends the fill pass even though the counting
-                    ' pass skipped over it.
-                    Exit For
+                    ' Empty lines are skipped, including the one a final CRLF leaves.
+                    Continue For
                 Else
                     ReadLine = ReadRecord(rec)
 
@@ -436,9 +432,8 @@ Partial Public Class FPDCLASSjH30
 
                 'ブランクスキップ
                 If ReadRecord(rec) = "" Then
-                    ' As in the other readers, a blank line ends the fill pass, and later lines
-                    ' are not read.
-                    Exit For
+                    ' Empty lines are skipped, including the one a final CRLF leaves.
+                    Continue For
                 Else
                     ReadLine = ReadRecord(rec)
 

@@ -64,10 +64,9 @@ Partial Public Class FPDCLASSjH30
             End If
 
             For i = 0 To rStr.Length - 1
-                ' Unlike the count, which skips every empty line, filling ends at the first empty
-                ' line. Matches after it are not stored.
+                ' Empty lines are skipped, including the one a final CRLF leaves.
                 If rStr(i) = "" Then
-                    Exit For
+                    Continue For
                 End If
                 rStr2 = rStr(i)
                 Select Case rStr2.Substring(7, 2)
@@ -158,8 +157,7 @@ Partial Public Class FPDCLASSjH30
                 End Select
             Next
 
-            ' cnt stays -1 when every match lies after the first empty line. In that case the
-            ' result is False even though columns were added.
+            ' cnt stays -1 when no match was stored.
             If cnt >= 0 Then
                 blnRtn = True
             End If
@@ -228,9 +226,9 @@ Partial Public Class FPDCLASSjH30
             End If
 
             For i = 0 To rStr.Length - 1
-                ' Filling ends at the first empty line, while the count skipped empty lines.
+                ' Empty lines are skipped, including the one a final CRLF leaves.
                 If rStr(i) = "" Then
-                    Exit For
+                    Continue For
                 End If
                 rStr2 = rStr(i)
                 Select Case rStr2.Substring(7, 2)
@@ -272,7 +270,7 @@ Partial Public Class FPDCLASSjH30
                 End Select
             Next
 
-            ' False when every match comes after the first empty line.
+            ' False when no match was stored.
             If cnt >= 0 Then
                 blnRtn = True
             End If

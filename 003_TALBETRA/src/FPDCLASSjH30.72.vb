@@ -51,9 +51,8 @@ Partial Public Class FPDCLASSjH30
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + iL)
             End If
             For i As Integer = 0 To pCSVDAT.Length - 1
-                ' Parsing stops at the first empty line, even though iL counted every non-empty
-                ' line. A trailing CrLf produces one such empty last element.
-                If pCSVDAT(i) = "" Then Exit For
+                ' Empty lines are skipped, including the one a final CRLF leaves.
+                If pCSVDAT(i) = "" Then Continue For
                 WORK0 = pCSVDAT(i)
                 ix2 = ix2 + 1
                 ' Each new row is cleared first, so column 7 and columns 78 to 200, which no field

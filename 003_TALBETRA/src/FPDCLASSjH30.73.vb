@@ -74,10 +74,9 @@ Partial Public Class FPDCLASSjH30
             '順次レコードの読み込み
             For iRecord = 0 To vntRecord.Length - 1
                 'データが無くなったら終わり
-                If vntRecord(iRecord) = "" Then Exit For
+                If vntRecord(iRecord) = "" Then Continue For
 
-                ' Reading stops at the first empty line, which is normally the one left by the
-                ' final CRLF.
+                ' Empty lines are skipped, including the one a final CRLF leaves.
                 strRecord = vntRecord(iRecord)
                 'レコード№
                 vntFNO = strRecord.Substring(7, 2)
@@ -231,7 +230,7 @@ Partial Public Class FPDCLASSjH30
             '順次レコードの読み込み
             For iRecord = 0 To vntRecord.Length - 1
                 'データが無くなったら終わり
-                If vntRecord(iRecord) = "" Then Exit For
+                If vntRecord(iRecord) = "" Then Continue For
 
                 strRecord = vntRecord(iRecord)
                 'レコード№
@@ -363,7 +362,7 @@ Partial Public Class FPDCLASSjH30
             '順次レコードの読み込み
             For iRecord = 0 To vntRecord.Length - 1
                 'データが無くなったら終わり
-                If vntRecord(iRecord) = "" Then Exit For
+                If vntRecord(iRecord) = "" Then Continue For
 
                 strRecord = vntRecord(iRecord)
                 'レコード№

@@ -57,10 +57,9 @@ Partial Public Class FPDCLASSjH30
             End If
 
             For i = 0 To line.Length - 1
-                ' Reading stops at the first empty line, so any lines after a blank line are not
-                ' loaded.
+                ' Empty lines are skipped, including the one a final CRLF leaves.
                 If line(i) = "" Then
-                    Exit For
+                    Continue For
                 End If
                 sLine = line(i)
 

@@ -407,12 +407,10 @@ Partial Public Class FPDCLASSjH30
                 ' 10 loaded records and 5 new lines give record indexes 10–14.
                 ReDim Preserve JISK042BW1(200, JISK042BW1.GetLength(1) - 1 + 空行カウント)
             End If
-            ' Reading stops at the first empty line. Non-empty lines after a blank one were
-            ' counted for sizing but are not loaded, so their slots stay Nothing. A trailing CrLf
-            ' only adds a final empty element, which ends the loop.
+            ' Empty lines are skipped, as in the count, including the one a trailing CrLf leaves.
             For ii As Integer = 0 To strLINE.Length - 1
                 If strLINE(ii) = "" Then
-                    Exit For
+                    Continue For
                 End If
                 strDATA = strLINE(ii)
                 RECCNT = RECCNT + 1
