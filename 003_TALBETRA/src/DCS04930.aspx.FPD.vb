@@ -78,7 +78,11 @@ Partial Public Class FPDCLASSjH30
                     ' Ten slots are allocated and nine are used, in the same order as the SQL2
                     ' column list.
                     Dim LWT1(9) As String
-                    ' A NULL column, or no comparison row at all, leaves its slot as Nothing.
+                    For k As Integer = 1 To 8
+                        LWT1(k) = "0"
+                    Next
+                    ' A NULL amount, or no comparison row at all, leaves its slot at "0", written as
+                    ' zero. A NULL office number leaves slot 0 as Nothing.
                     If READDR1.HasRows = True AndAlso READDR1.Read() Then
                         If IsDBNull(READDR1.Item("t1_J0001")) = False Then LWT1(0) = READDR1.Item("t1_J0001")
                         If IsDBNull(READDR1.Item("t1_J0011")) = False Then LWT1(1) = READDR1.Item("t1_J0011")
@@ -102,6 +106,9 @@ Partial Public Class FPDCLASSjH30
                     ' Seven of the eight slots are used. J4506 and J4507 are not read, which is
                     ' why the output numbering skips 6 and 7.
                     Dim LWT2(7) As String
+                    For k As Integer = 0 To 6
+                        LWT2(k) = "0"
+                    Next
                     If READDR1.HasRows = True AndAlso READDR1.Read() Then
                         If IsDBNull(READDR1.Item("t1_J4501")) = False Then LWT2(0) = READDR1.Item("t1_J4501")
                         If IsDBNull(READDR1.Item("t1_J4502")) = False Then LWT2(1) = READDR1.Item("t1_J4502")

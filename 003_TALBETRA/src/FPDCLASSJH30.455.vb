@@ -65,6 +65,9 @@ Partial Public Class FPDCLASSjH30
                     If JISY1F12reader IsNot Nothing Then JISY1F12reader.Dispose()
                     JISY1F12reader = dbj.ExecuteSql2(SEQ)
                     Dim putDataNo13(9) As String
+                    For k As Integer = 1 To 8
+                        putDataNo13(k) = "0"
+                    Next
                     If JISY1F12reader.HasRows AndAlso JISY1F12reader.Read() Then
                         If IsDBNull(JISY1F12reader("t1_J1501")) = False Then putDataNo13(1) = JISY1F12reader("t1_J1501")
                         If IsDBNull(JISY1F12reader("t1_J1502")) = False Then putDataNo13(2) = JISY1F12reader("t1_J1502")

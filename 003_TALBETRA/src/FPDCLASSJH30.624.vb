@@ -81,9 +81,13 @@ Partial Public Class FPDCLASSjH30
                     MEISAISTR_MEN = MEISAISTR_MEN & " AND t1.DIV=1+26"
                     If dw1 IsNot Nothing Then dw1.Dispose()
                     dw1 = dbj.ExecuteSql2(MEISAISTR_MEN)
-                    ' Index 9 is never filled. An entry stays Nothing when its column is DBNull or
-                    ' when the query returns no row.
+                    ' Index 9 is never filled. When its column is DBNull or the query returns no
+                    ' row, an amount entry keeps "0" and is written as zero; the J0001 entry stays
+                    ' Nothing.
                     Dim s3(9) As String
+                    For k As Integer = 1 To 8
+                        s3(k) = "0"
+                    Next
                     Dim intIDIX As Integer = 0
                     If dw1.HasRows = True AndAlso dw1.Read() Then
                         If IsDBNull(dw1("t1_J0001")) = False Then
@@ -128,9 +132,11 @@ Partial Public Class FPDCLASSjH30
                     MEISAISTR_MEN = MEISAISTR_MEN & " WHERE  t1.NENDO='" & NENDOX.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & dw0("tb1_TCD") & " AND t1.HCD=" & dw0("tb1_HCD")
                     If dw1 IsNot Nothing Then dw1.Dispose()
                     dw1 = dbj.ExecuteSql2(MEISAISTR_MEN)
-                    ' Index 7 is never filled. Entries stay Nothing under the same conditions as
-                    ' s3.
+                    ' Index 7 is never filled. Entries keep "0" under the same conditions as s3.
                     Dim s7(7) As String
+                    For k As Integer = 0 To 6
+                        s7(k) = "0"
+                    Next
                     intIDIX = 0
                     If dw1.HasRows = True AndAlso dw1.Read() Then
                         If IsDBNull(dw1("t1_J3501")) = False Then

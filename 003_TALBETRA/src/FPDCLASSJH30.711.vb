@@ -180,8 +180,12 @@ Partial Public Class FPDCLASSjH30
                     ' jsi(54) holds 55 slots, and slot 54 is never filled. Type k (t1 to t6) uses
                     ' slots 9*(k-1) to 9*(k-1)+8 in the column order J0001, J0011, J0012, J0013,
                     ' J0014, J0015, J0017, J0018, J0019. For example, t3_J0013 lands in 9*2+3 =
-                    ' 21.
+                    ' 21. With no row, or a NULL column, an amount slot keeps "0" and is written as
+                    ' zero; a J0001 slot stays Nothing.
                     Dim jsi(54) As String
+                    For k As Integer = 0 To 53
+                        If k Mod 9 <> 0 Then jsi(k) = "0"
+                    Next
                     If jisyReader.HasRows = True AndAlso jisyReader.Read() Then
                         '種類別
                         '定員

@@ -176,9 +176,13 @@ Partial Public Class FPDCLASSjH30
                     objReader2 = dbj.ExecuteSql2(strSelect2)
                     ' Holds 9 columns per breakdown row, with tN starting at slot (N-1)*9; for
                     ' example, t4_J0011 lands in slot 27+1 = 28. The array has 55 slots and
-                    ' slot 54 is never filled. A slot stays Nothing when its column is NULL.
-                    ' Every slot stays Nothing when the second query returns no row.
+                    ' slot 54 is never filled. When its column is NULL, or the second query returns
+                    ' no row, an amount slot keeps "0" and is written as zero; a J0001 slot stays
+                    ' Nothing.
                     Dim tmp(54) As String
+                    For k As Integer = 0 To 53
+                        If k Mod 9 <> 0 Then tmp(k) = "0"
+                    Next
                     '件数確認
                     If objReader2.HasRows = True AndAlso objReader2.Read() Then
                         ' NULL columns are skipped so that their slot keeps Nothing instead of
