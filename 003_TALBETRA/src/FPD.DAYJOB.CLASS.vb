@@ -48,11 +48,9 @@ Partial Public Class FPDCLASSjH30
                     ' DIV is also written as the literal 2 in both the UPDATE and the INSERT. All
                     ' three must change together, or the stored DIV will no longer match the key.
                     Dim DIV As String = "2"                               '障害種別
-                    ' The key is the four-digit year, six zeros, the prefecture number, column 2
-                    ' as it stands and DIV padded to two digits. Year 2018, prefecture 13, column
-                    ' 2 "5" and DIV "2" give "20180000001352". Column 2 is not padded here, unlike
-                    ' HCD, so "5" and "005" give different keys and so different rows.
-                    Dim CHKKEY As String = DateTime.Parse(NENDO).ToString("yyyy") & "000000" & TCD & JISYFDW2(2, i) & Integer.Parse(DIV).ToString("00")
+                    ' The insurer code goes into the key as three digits, so "5" and "005" give the
+                    ' same key.
+                    Dim CHKKEY As String = DateTime.Parse(NENDO).ToString("yyyy") & "000000" & TCD & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(DIV).ToString("00")
 
                     '全身障害発生年月日、その他障害発生年月日等発生年月日をワーク日付(西暦６桁)から厚労省出力日付(西暦８桁)に転換
                     Dim ZSDATE As String = If(Len(JISYFDW2(8, i)) >= 6, JISYFDW2(8, i).Substring(0, 6), "")

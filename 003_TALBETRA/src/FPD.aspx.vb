@@ -52,7 +52,7 @@ Partial Public Class FPDCLASSjH30
                         Dim sK As String
                         gﾄﾄﾞｳﾌｹﾝ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                         分類 = d
-                        チェックキー = Date.Parse(g基準日).ToString("yyyy") & "000000" & gﾄﾄﾞｳﾌｹﾝ & JISYFDW2(2, r) & Integer.Parse(分類).ToString("00")
+                        チェックキー = Date.Parse(g基準日).ToString("yyyy") & "000000" & gﾄﾄﾞｳﾌｹﾝ & Val(JISYFDW2(2, r)).ToString("000") & Integer.Parse(分類).ToString("00")
                         ' Rows whose HCD fails this check against 保険者マスタ with SEL=1 are
                         ' skipped for every category.
                         If ワーク有(JISYFDW2(2, r), "保険者マスタ", "HCD", "SEL=1") Then

@@ -68,13 +68,12 @@ Partial Public Class FPDCLASSjH30
                     ' written as 00.
                     Dim w_サブコード As String = "00"
 
-                    ' The key is the four-digit year, six zeros, the prefecture argument as
-                    ' passed, the insurer code exactly as read from field 2, and a two-digit
-                    ' subcode. For year 2018, prefecture "13" and insurer "005" the key is
+                    ' For year 2018, prefecture "13" and insurer "005" the key is
                     ' "20180000001300500". The UPDATE finds rows by this key alone. Any change to
-                    ' how the key is built leaves earlier rows unmatched and inserts new ones
-                    ' beside them.
-                    Dim w_CHKKEY As String = System.DateTime.Parse(w_年度).ToString("yyyy") & "000000" & w_都道府県番号 & JISYFDW2(2, i) & Integer.Parse(w_サブコード).ToString("00")
+                    ' how the key is built leaves earlier rows unmatched and inserts new ones beside
+                    ' them. The insurer code goes into the key as three digits, so "5" and "005"
+                    ' give the same key.
+                    Dim w_CHKKEY As String = System.DateTime.Parse(w_年度).ToString("yyyy") & "000000" & w_都道府県番号 & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(w_サブコード).ToString("00")
 
                     '存在しない事もある()
                     If ワーク有(JISYFDW2(2, i), "保険者マスタ", "HCD", "SEL=1") Then
@@ -98,7 +97,7 @@ Partial Public Class FPDCLASSjH30
                         ' the key keeps "01".
                         strSQL = strSQL + ",TCD = " & Val(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ)
                         ' This column gets the insurer code padded to three digits, so 5 becomes
-                        ' 005. The key uses field 2 exactly as read, without this padding.
+                        ' 005, as the key does.
                         strSQL = strSQL + ",HCD = " & Val(JISYFDW2(2, i)).ToString("000")
                         strSQL = strSQL + ",DIV = " & "00"
                         strSQL = strSQL + ",CHKKEY = '" & w_CHKKEY.Replace("'", "''") & "'"

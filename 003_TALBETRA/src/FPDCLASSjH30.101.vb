@@ -100,12 +100,10 @@ Partial Public Class FPDCLASSjH30
                         ' strDiv holds the DIV as text. The comparisons such as strDiv = 1 convert
                         ' it back to a number.
                         strDiv = intDiv
-                        ' The match key is the year, six zeros, the prefecture parameter, column 2
-                        ' exactly as it stands and the DIV padded to two digits. For example, a
-                        ' 2018 row with prefecture "13", column 2 "001" and DIV 5 gives
-                        ' "20180000001300105". Because column 2 is not padded here, "7" and "007"
-                        ' produce different keys even though HCD is written as 007 for both.
-                        FieldY07013F11C = Date.Parse(strDate).ToString("yyyy") & "000000" & strTodouhuken & JISYFDW2(2, intRow) & Integer.Parse(strDiv).ToString("00")
+                        ' For example, a 2018 row with prefecture "13", column 2 "001" and DIV 5
+                        ' gives "20180000001300105". The insurer code goes into the key as three
+                        ' digits, so "5" and "005" give the same key.
+                        FieldY07013F11C = Date.Parse(strDate).ToString("yyyy") & "000000" & strTodouhuken & Val(JISYFDW2(2, intRow)).ToString("000") & Integer.Parse(strDiv).ToString("00")
 
                         '保険者マスタにあり
                         If ワーク有(JISYFDW2(2, intRow), "保険者マスタ", "HCD", "SEL=1") Then

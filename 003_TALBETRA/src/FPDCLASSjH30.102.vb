@@ -86,7 +86,7 @@ Partial Public Class FPDCLASSjH30
                         ' The update matches on this key alone, so it must stay unique per year,
                         ' prefecture, insurer and division. DateTime.Parse reads NENDODATE back in
                         ' the same culture that produced it.
-                        CHKKEY = DateTime.Parse(NENDODATE).ToString("yyyy") & "000000" & FDKEY & JISYFDW2(2, row) & Integer.Parse(DivINDEX).ToString("00")
+                        CHKKEY = DateTime.Parse(NENDODATE).ToString("yyyy") & "000000" & FDKEY & Val(JISYFDW2(2, row)).ToString("000") & Integer.Parse(DivINDEX).ToString("00")
 
                         ' Rows whose insurer fails the ワーク有 check against 保険者マスタ are skipped for
                         ' every division.

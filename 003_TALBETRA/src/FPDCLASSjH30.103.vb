@@ -61,11 +61,9 @@ Partial Public Class FPDCLASSjH30
                         wDIV = j
                         ' CHKKEY is the only match key for the UPDATE. Example: year 2018,
                         ' prefecture "13", HCD "001" and slot 31 give "2018" & "000000" & "13" &
-                        ' "001" & "31" = "20180000001300131". It uses the prefecture and HCD text
-                        ' as given, while the TCD and HCD columns store Val forms. A caller
-                        ' passing "013" instead of "13" therefore produces a different key for the
-                        ' same row.
-                        wCHKKEY = Date.Parse(w年度日付).ToString("yyyy") & "000000" & wHCD & JISYFDW2(2, I) & Integer.Parse(wDIV).ToString("00")
+                        ' "001" & "31" = "20180000001300131". The insurer code goes into the key as
+                        ' three digits, so "5" and "005" give the same key.
+                        wCHKKEY = Date.Parse(w年度日付).ToString("yyyy") & "000000" & wHCD & Val(JISYFDW2(2, I)).ToString("000") & Integer.Parse(wDIV).ToString("00")
 
 
                         If ワーク有(JISYFDW2(2, I), "保険者マスタ", "HCD", "SEL=1") Then 'HCDｺｰﾄﾞが保険者マスタ参照してないもの表のデータは取込まない

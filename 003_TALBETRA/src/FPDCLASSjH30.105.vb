@@ -47,10 +47,9 @@ Partial Public Class FPDCLASSjH30
                 If JISYFDW2(7, i) = "Y07013F" And JISYFDW2(3, i) = "01" And sDT >= g開始年度 And sDT <= g終了年度 Then
                     gﾄﾄﾞｳﾌｹﾝ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = "00"
-                    ' The key is the year, then "000000", the prefecture number, the raw HCD text
-                    ' and "00". For example, 2015, "13" and "001" give "20150000001300100". HCD is
-                    ' used here as stored, while the HCD column below is padded to three digits.
-                    gCHKKEY = DateTime.Parse(sDT).ToString("yyyy") & "000000" & gﾄﾄﾞｳﾌｹﾝ & JISYFDW2(2, i) & Integer.Parse(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ).ToString("00")
+                    ' For example, 2015, "13" and "001" give "20150000001300100". The insurer code
+                    ' goes into the key as three digits, so "5" and "005" give the same key.
+                    gCHKKEY = DateTime.Parse(sDT).ToString("yyyy") & "000000" & gﾄﾄﾞｳﾌｹﾝ & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ).ToString("00")
                     ' Quotes are doubled because the key is placed inside SQL string literals.
                     sCHKKEY = gCHKKEY.Replace("'", "''")
 

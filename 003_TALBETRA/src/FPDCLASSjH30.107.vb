@@ -77,12 +77,10 @@ Partial Public Class FPDCLASSjH30
                         ' div stays a String. The comparisons with integers below rely on
                         ' implicit conversion, so "1" to "15" match 1 to 15.
                         Dim div As String = CStr(divX)
-                        ' The key is the four-digit year, six zeros, the caller's code as
-                        ' given, column 2 as given, and the category padded to two digits.
-                        ' Year 2018, code "13", column 2 "001" and div 5 give
-                        ' "20180000001300105". Neither code is padded here, so their widths as
-                        ' supplied decide whether later runs find the same row.
-                        Dim key As String = DateTime.Parse(ym).ToString("yyyy") & "000000" & tcd & JISYFDW2(2, I) & Integer.Parse(div).ToString("00")
+                        ' Year 2018, code "13", column 2 "001" and div 5 give "20180000001300105".
+                        ' The insurer code goes into the key as three digits, so "5" and "005" give
+                        ' the same key.
+                        Dim key As String = DateTime.Parse(ym).ToString("yyyy") & "000000" & tcd & Val(JISYFDW2(2, I)).ToString("000") & Integer.Parse(div).ToString("00")
                         ' Rows for which this check returns False write nothing for this
                         ' category.
                         If ワーク有(JISYFDW2(2, I), "保険者マスタ", "HCD", "SEL=1") Then

@@ -41,7 +41,7 @@ Partial Public Class FPDCLASSjH30
                         ' read from row 2, and the two-digit category. For example, 2018, "13",
                         ' "005" and 31 give "20180000001300531". Changing any part leaves existing
                         ' records unmatched, so new rows are inserted beside them.
-                        Dim CHKKEY = DateTime.Parse(対象年度).ToString("yyyy") & "000000" & 保険者番号 & JISYFDW2(2, pI) & Integer.Parse(区分8).ToString("00")
+                        Dim CHKKEY = DateTime.Parse(対象年度).ToString("yyyy") & "000000" & 保険者番号 & Val(JISYFDW2(2, pI)).ToString("000") & Integer.Parse(区分8).ToString("00")
                         ' Only insurer codes present in 保険者マスタ with SEL=1 are written. Other codes
                         ' are skipped without notice.
                         If ワーク有(JISYFDW2(2, pI), "保険者マスタ", "HCD", "SEL=1") Then

@@ -59,11 +59,9 @@ Partial Public Class FPDCLASSjH30
                     w枝番 = "00"
                     'ｷｰ
                     Dim w_CHKKEY As String
-                    ' The key is the year, six zeros, the prefecture, the raw insurer code and the
-                    ' branch. For example, 2018, "13" and "001" give "20180000001300100". The
-                    ' insurer code is not padded here, but HCD is padded to three digits, so "1"
-                    ' and "001" store the same HCD under different keys.
-                    w_CHKKEY = DateTime.Parse(w支払い年月).ToString("yyyy") & "000000" & w都道府県番号 & JISYFDW2(2, i) & Integer.Parse(w枝番).ToString("00")
+                    ' For example, 2018, "13" and "001" give "20180000001300100". The insurer code
+                    ' goes into the key as three digits, so "5" and "005" give the same key.
+                    w_CHKKEY = DateTime.Parse(w支払い年月).ToString("yyyy") & "000000" & w都道府県番号 & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(w枝番).ToString("00")
                     ' Only records for which ワーク有 returns True are written. The condition text
                     ' embeds Val of the prefecture number and SEL=1.
                     If ワーク有(JISYFDW2(2, i), "保険者マスタ", "HCD", "TCD=" & Val(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " And SEL=1") = True Then

@@ -132,12 +132,11 @@ Partial Public Class FPDCLASSjH30
                     ' Integer.Parse("00").ToString("00") is always "00", so every key ends in 00,
                     ' matching DIV = 00.
                     Dim NO2 As String = "00"
-                    ' Key = 4-digit year & "000000" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ as passed & the raw HCD text
-                    ' & "00". Example: year 2025, "13" and "005" give "20250000001300500". Neither
-                    ' part is padded here, so "5" and "005" make different keys. Rows already in
+                    ' Example: year 2025, "13" and "005" give "20250000001300500". Rows already in
                     ' JISY083 must have been keyed with the same text, or the UPDATE finds nothing
-                    ' and a second row is inserted.
-                    Dim CHKKEY As String = Date.Parse(YY).ToString("yyyy") & "000000" & NO1 & JISYFDW2(2, lc) & Integer.Parse(NO2).ToString("00")
+                    ' and a second row is inserted. The insurer code goes into the key as three
+                    ' digits, so "5" and "005" give the same key.
+                    Dim CHKKEY As String = Date.Parse(YY).ToString("yyyy") & "000000" & NO1 & Val(JISYFDW2(2, lc)).ToString("000") & Integer.Parse(NO2).ToString("00")
 
                     Dim sData7() As String '厚生男
                     Dim sData8() As String '厚生女

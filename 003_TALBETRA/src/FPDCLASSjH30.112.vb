@@ -18,7 +18,7 @@ Partial Public Class FPDCLASSjH30
                     If JISYFDW2(7, r1) = "Y07016F" And JISYFDW2(3, r1) = "01" And revKEY2 >= g開始年度 And revKEY2 <= g終了年度 Then
                         Dim s市名コード As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                         Dim s様式 As String = r
-                        strCHKKEY = DateTime.Parse(revKEY2).ToString("yyyy") & "000000" & s市名コード & JISYFDW2(2, r1) & Integer.Parse(s様式).ToString("00")
+                        strCHKKEY = DateTime.Parse(revKEY2).ToString("yyyy") & "000000" & s市名コード & Val(JISYFDW2(2, r1)).ToString("000") & Integer.Parse(s様式).ToString("00")
                         If ワーク有(JISYFDW2(2, r1), "保険者マスタ", "HCD", "SEL=1") Then
 
                             Dim sDATA02() As String = ワーク参照1("JISYFDW2", "DATA[]", "様式=Y07016F AND REC=02 AND NENDO=" & JISYFDW2(0, r1) & " AND TCD=" & JISYFDW2(1, r1) & " AND HCD=" & JISYFDW2(2, r1), r1 + 1)

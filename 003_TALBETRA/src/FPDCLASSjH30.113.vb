@@ -97,12 +97,10 @@ Partial Public Class FPDCLASSjH30
                         ''共通項目
                         str保険者 = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                         str期間 = strDIV
-                        ' CHKKEY is the four-digit year, six zeros, the prefecture code as passed,
-                        ' the insurer code exactly as stored in row 2, and DIV as two digits. For
-                        ' example 2018, "13", "005" and 16 give "20180000001300516". The insurer
-                        ' code goes in here as raw text but into HCD as a number, so "5" and "005"
-                        ' give different keys for the same HCD.
-                        str_CHK = Date.Parse(gYY開始月).ToString("yyyy") & "000000" & str保険者 & JISYFDW2(2, l) & Integer.Parse(str期間).ToString("00")
+                        ' For example 2018, "13", "005" and 16 give "20180000001300516". The insurer
+                        ' code goes into the key as three digits, so "5" and "005" give the same
+                        ' key.
+                        str_CHK = Date.Parse(gYY開始月).ToString("yyyy") & "000000" & str保険者 & Val(JISYFDW2(2, l)).ToString("000") & Integer.Parse(str期間).ToString("00")
 
                         ''参照ワーク
                         If ワーク有(JISYFDW2(2, l), "保険者マスタ", "HCD", "SEL=1") = True Then

@@ -65,7 +65,7 @@ Partial Public Class FPDCLASSjH30
 
                             ｋ事業所番号 = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                             ｋ月 = cnt
-                            ｋCHKKEY = Date.Parse(wSeireki).ToString("yyyy") & "000000" & ｋ事業所番号 & JISYFDW2(2, j) & Integer.Parse(ｋ月).ToString("00")
+                            ｋCHKKEY = Date.Parse(wSeireki).ToString("yyyy") & "000000" & ｋ事業所番号 & Val(JISYFDW2(2, j)).ToString("000") & Integer.Parse(ｋ月).ToString("00")
 
 
                             Dim wrec11(), wrec12(), wrec13() As String

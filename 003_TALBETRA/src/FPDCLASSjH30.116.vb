@@ -31,11 +31,10 @@ Partial Public Class FPDCLASSjH30
                 If JISYFDW2(7, i) = "Y07016F" And JISYFDW2(3, i) = "01" And (年度 >= g開始年度 And 年度 <= g終了年度) Then
                     Dim gDFKEY As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     Dim gSYUBETU As String = "00"
-                    ' The key is the year, six zeros, the prefecture as passed, the insurer code
-                    ' as read and "00". For example, 2018, "13" and "001" give
-                    ' "20180000001300100". Both the UPDATE and the INSERT rely on it to identify
-                    ' one row.
-                    Dim gCHKKEY As String = Date.Parse(年度).ToString("yyyy") & "000000" & gDFKEY & JISYFDW2(2, i) & Integer.Parse(gSYUBETU).ToString("00")
+                    ' For example, 2018, "13" and "001" give "20180000001300100". Both the UPDATE
+                    ' and the INSERT rely on it to identify one row. The insurer code goes into the
+                    ' key as three digits, so "5" and "005" give the same key.
+                    Dim gCHKKEY As String = Date.Parse(年度).ToString("yyyy") & "000000" & gDFKEY & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(gSYUBETU).ToString("00")
                     Dim 還付額 As String() = Nothing
                     Dim 除外公費 As String() = Nothing
                     Dim 国出再 As String() = Nothing
@@ -72,9 +71,8 @@ Partial Public Class FPDCLASSjH30
                         sQUERY = sQUERY & ",TUKI = null"                                                                                            '対象月
                         ' The prefecture number goes in unquoted, so it must be numeric text.
                         sQUERY = sQUERY & ",TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ                                                                       '都道府県番号
-                        ' HCD is stored zero-padded to three digits, but the key uses the insurer
-                        ' code as read. A code shorter than three characters gives a key that does
-                        ' not match the padded HCD.
+                        ' HCD is stored zero-padded to three digits, as the key uses the insurer
+                        ' code.
                         sQUERY = sQUERY & ",HCD = " & Val(JISYFDW2(2, i)).ToString("000")                                                           '事業主体番号
                         ' DIV is written as 00 to match the "00" at the end of CHKKEY.
                         sQUERY = sQUERY & ",DIV = 00"

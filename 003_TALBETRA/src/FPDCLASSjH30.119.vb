@@ -68,7 +68,7 @@ Partial Public Class FPDCLASSjH30
 
                 'CHKKEY
                 Dim stlKEY As String = DateTime.Parse(stlED_YMD).ToString("yyyy") & "000000" & _stlHN_TOT_CD_s _
-                              & JISYFDW2(2, cnt) & Integer.Parse(_stlHN_HON).ToString("00")
+                              & Val(JISYFDW2(2, cnt)).ToString("000") & Integer.Parse(_stlHN_HON).ToString("00")
 
                 ' Only insurers that pass this check against 保険者マスタ are written. Other rows are
                 ' skipped with no UPDATE or INSERT.
@@ -92,8 +92,8 @@ Partial Public Class FPDCLASSjH30
                     stlSQL &= "NENDO = '" & stlED_YMD & "'"
                     stlSQL &= ",TUKI = null"
                     ' Val drops leading zeros, so a prefecture code "01" is written to TCD as 1
-                    ' while CHKKEY keeps the text "01". Likewise HCD is formatted as "000" but
-                    ' written unquoted, while the key uses column 2 as it stands.
+                    ' while CHKKEY keeps the text "01". HCD is formatted as "000", as in the
+                    ' key, and written unquoted.
                     stlSQL &= ",TCD = " & Val(_stlHN_TOT_CD_s)
                     stlSQL &= ",HCD = " & Val(JISYFDW2(2, cnt)).ToString("000")
                     stlSQL &= ",DIV = 00"

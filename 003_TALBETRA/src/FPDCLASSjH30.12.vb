@@ -157,7 +157,7 @@ Partial Public Class FPDCLASSjH30
 
                     Dim W更新後都道府県 As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     Dim W更新後枝番 As String = "00"
-                    Dim wCHKKEY As String = DateTime.Parse(wDATE).ToString("yyyy") & "000000" & W更新後都道府県 & JISY01W1(2, wINP_LOOP) & Integer.Parse(W更新後枝番).ToString("00")
+                    Dim wCHKKEY As String = DateTime.Parse(wDATE).ToString("yyyy") & "000000" & W更新後都道府県 & Val(JISY01W1(2, wINP_LOOP)).ToString("000") & Integer.Parse(W更新後枝番).ToString("00")
 
                     If ワーク有(JISY01W1(2, wINP_LOOP), "保険者マスタ", "HCD", "TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And SEL=1") Then
 

@@ -60,11 +60,10 @@ Partial Public Class FPDCLASSjH30
                     Dim JISY04A3_H05 As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     Dim JISY04A3_H04 As String = "00"
                     Dim wKYUFU_KBN As String = g区分 ' 給付区分
-                    ' The key is the four-digit year, then "000000", then the gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ text,
-                    ' then field 2 exactly as stored, then "00". For 2015, "13" and "001" it is
-                    ' "2015000000" & "13" & "001" & "00" = "20150000001300100". Field 2 is not
-                    ' padded here, unlike HCD, so its stored width decides the key's length.
-                    Dim JISY04A3_KEY As String = Date.Parse(wDate).ToString("yyyy") & "000000" & JISY04A3_H05 & JISYFDW2(2, rp) & Integer.Parse(JISY04A3_H04).ToString("00")
+                    ' For 2015, "13" and "001" it is "2015000000" & "13" & "001" & "00" =
+                    ' "20150000001300100". The insurer code goes into the key as three digits, so
+                    ' "5" and "005" give the same key.
+                    Dim JISY04A3_KEY As String = Date.Parse(wDate).ToString("yyyy") & "000000" & JISY04A3_H05 & Val(JISYFDW2(2, rp)).ToString("000") & Integer.Parse(JISY04A3_H04).ToString("00")
 
                     ' 保険者マスタ処理
                     If ワーク有(JISYFDW2(2, rp), "保険者マスタ", "HCD", "SEL=1") Then

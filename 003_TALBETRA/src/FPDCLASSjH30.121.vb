@@ -143,15 +143,15 @@ Partial Public Class FPDCLASSjH30
                        G_Date >= g開始年度 And G_Date <= g終了年度 Then
 
                         ' The summary row is identified by KBN together with CHKKEY. CHKKEY is the
-                        ' year, six zeros, the prefecture text as passed, column 2 as read, and
-                        ' the category as two digits. For example, 2018, "13", "005" and category
-                        ' 3 give "20180000001300503". Both texts go into the key unchanged, so "5"
-                        ' and "005" give different keys, although HCD is stored as 005 for both.
+                        ' year, six zeros, the prefecture text as passed, column 2 as three
+                        ' digits, and the category as two digits. For example, 2018, "13", "005"
+                        ' and category 3 give "20180000001300503". "5" gives the same key, and HCD
+                        ' is stored as 005 for both.
                         Dim p_TCD As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                         Dim p_DIV As String = div
                         Dim p_KBN As String = g区分
                         '---↑↑20200427
-                        Dim p_CHKKEY As String = DateTime.Parse(G_Date).ToString("yyyy") & "000000" & p_TCD & JISYFDW2(2, j) & Integer.Parse(p_DIV).ToString("00")
+                        Dim p_CHKKEY As String = DateTime.Parse(G_Date).ToString("yyyy") & "000000" & p_TCD & Val(JISYFDW2(2, j)).ToString("000") & Integer.Parse(p_DIV).ToString("00")
 
                         ' Only insurers flagged SEL=1 in 保険者マスタ produce a record; other insurers
                         ' are skipped without writing anything.

@@ -49,7 +49,7 @@ Partial Public Class FPDCLASSjH30
                     ' This is the key for the target row: a four-digit year, six zeros, the
                     ' prefecture number, the insurer code and a two-digit division. For year
                     ' 2025, prefecture "13" and insurer "101" the key is "20250000001310100".
-                    t計画策定年月日 = Date.Parse(dNENDOw).ToString("yyyy") & "000000" & t保険者番号 & JISYFDW2(2, i) & Integer.Parse(t区分).ToString("00")
+                    t計画策定年月日 = Date.Parse(dNENDOw).ToString("yyyy") & "000000" & t保険者番号 & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(t区分).ToString("00")
                     ' Nothing is written for an insurer unless ワーク有 returns True for its code.
                     If ワーク有(JISYFDW2(2, i), "保険者マスタ", "HCD", "SEL=1") Then
                         ' Each lookup fetches the same year, prefecture and insurer under a

@@ -35,7 +35,7 @@ Partial Public Class FPDCLASSjH30
 
                         NENDODO = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                         NENDOHCD = Dvs
-                        CHKKEY = Date.Parse(NENDO).ToString("yyyy") & "000000" & NENDODO & JISYFDW2(2, j) & Integer.Parse(NENDOHCD).ToString("00")
+                        CHKKEY = Date.Parse(NENDO).ToString("yyyy") & "000000" & NENDODO & Val(JISYFDW2(2, j)).ToString("000") & Integer.Parse(NENDOHCD).ToString("00")
 
                         If ワーク有(JISYFDW2(2, j), "保険者マスタ", "HCD", "SEL=1") = True Then
                             JYOUI = ワーク参照1("JISYFDW2", "DATA[]", "様式=Y07021F AND REC=02 AND NENDO=" & JISYFDW2(0, j) & " AND TCD=" & JISYFDW2(1, j) & " AND HCD=" & JISYFDW2(2, j), j + 1)

@@ -57,14 +57,13 @@ Partial Public Class FPDCLASSjH30
                         '保健者ｺｰﾄﾞ
                         strHCODE = intCNT
                         '一意キー
-                        strCHK = Date.Parse(strNENDO).ToString("yyyy") & "000000" & strTCODE & JISYFDW2(2, intI1) & Integer.Parse(strHCODE).ToString("00")
+                        strCHK = Date.Parse(strNENDO).ToString("yyyy") & "000000" & strTCODE & Val(JISYFDW2(2, intI1)).ToString("000") & Integer.Parse(strHCODE).ToString("00")
                         ' CHKKEY is built from the year, six zeros, the prefecture code, the
-                        ' insurer cell as written, and the two-digit slot. For example, year 2025,
-                        ' prefecture "13", insurer "123" and slot 31 give "20250000001312331". The
-                        ' insurer part is the raw cell, while the HCD column is padded to three
-                        ' digits, so the key depends on how the cell was written. Only insurers
-                        ' for which ワーク有 returns True against 保険者マスタ HCD with SEL=1 are written;
-                        ' the others are skipped for every slot.
+                        ' insurer cell as three digits, and the two-digit slot. For example, year
+                        ' 2025, prefecture "13", insurer "123" and slot 31 give
+                        ' "20250000001312331". Only insurers for which ワーク有 returns True against
+                        ' 保険者マスタ HCD with SEL=1 are written; the others are skipped for every
+                        ' slot.
                         If ワーク有(JISYFDW2(2, intI1), "保険者マスタ", "HCD", "SEL=1") = True Then
                             'データ編集-----------------------------------------------------------------------------------------------------------------
                             Dim bufY07021 As String() = {JISYFDW2(8, intI1), JISYFDW2(9, intI1), JISYFDW2(10, intI1), JISYFDW2(11, intI1), JISYFDW2(12, intI1),

@@ -36,11 +36,10 @@ Partial Public Class FPDCLASSjH30
                   年度 >= g開始年度 And 年度 <= g終了年度 Then
                         Dim 都道府県番号 As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                         Dim 中分類コード As String = 調査対象中分類コード
-                        ' CHKKEY is year, six zeros, the prefecture argument as passed, the raw
-                        ' insurer text from column 2, and a two-digit category. For example 2018,
-                        ' "13", "001" and 46 give "20180000001300146". The prefecture and insurer
-                        ' text are not padded, so "13" and "013" produce different keys.
-                        Dim CHKKEY As String = DateTime.Parse(年度).ToString("yyyy") & "000000" & 都道府県番号 & JISYFDW2(2, Row) & Integer.Parse(中分類コード).ToString("00")
+                        ' For example 2018, "13", "001" and 46 give "20180000001300146". The insurer
+                        ' code goes into the key as three digits, so "5" and "005" give the same
+                        ' key.
+                        Dim CHKKEY As String = DateTime.Parse(年度).ToString("yyyy") & "000000" & 都道府県番号 & Val(JISYFDW2(2, Row)).ToString("000") & Integer.Parse(中分類コード).ToString("00")
                         ' A row is written only when ワーク有 finds the insurer code under 保険者マスタ /
                         ' HCD with SEL=1.
                         If ワーク有(JISYFDW2(2, Row), "保険者マスタ", "HCD", "SEL=1") Then

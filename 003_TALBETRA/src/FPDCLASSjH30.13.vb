@@ -38,12 +38,10 @@ Partial Public Class FPDCLASSjH30
                 If JISYFDW2(7, q) = "Y0102" And strNENDO >= g開始年度 And strNENDO <= g終了年度 Then
                     Dim TCD = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     Dim div = "00"
-                    ' The key is the four-digit year, "000000", the prefecture text, the insurer
-                    ' code text as imported (not zero-padded) and "00". For example, year 2025,
-                    ' prefecture "13" and insurer "5" give "202500000013500". The UPDATE finds
-                    ' rows by this key, so any change to its layout stops existing rows from
-                    ' matching.
-                    Dim CHKKEY As String = DateTime.Parse(strNENDO).ToString("yyyy") & "000000" & TCD & JISYFDW2(2, q) & Integer.Parse(div).ToString("00")
+                    ' The UPDATE finds rows by this key, so any change to its layout stops existing
+                    ' rows from matching. The insurer code goes into the key as three digits, so "5"
+                    ' and "005" give the same key.
+                    Dim CHKKEY As String = DateTime.Parse(strNENDO).ToString("yyyy") & "000000" & TCD & Val(JISYFDW2(2, q)).ToString("000") & Integer.Parse(div).ToString("00")
                     ' Only insurers that pass ワーク有 against 保険者マスタ, filtered to this prefecture and
                     ' SEL=1, are written. Other rows are skipped without any message.
                     If ワーク有(JISYFDW2(2, q), "保険者マスタ", "HCD", "TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And SEL=1") Then
@@ -53,8 +51,8 @@ Partial Public Class FPDCLASSjH30
                         sql &= "NENDO = '" & strNENDO & "'"
                         sql &= ",TUKI = null"
                         sql &= ",TCD = " & Val(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ)
-                        ' HCD is stored as a number, while CHKKEY keeps the insurer code exactly
-                        ' as imported.
+                        ' HCD is stored as a number, while CHKKEY holds the insurer code as three
+                        ' digits.
                         sql &= ",HCD = " & Val(JISYFDW2(2, q)).ToString("000")
                         sql &= ",DIV = 00"
                         sql &= ",CHKKEY = '" & CHKKEY.Replace("'", "''") & "'"

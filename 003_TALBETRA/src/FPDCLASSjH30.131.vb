@@ -54,14 +54,10 @@ Partial Public Class FPDCLASSjH30
 
                         castTCD = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                         castDIV = CStr(intDiv)
-                        ' The key is the four-digit year, six zeros, the prefecture code exactly
-                        ' as passed, the HCD exactly as read from the row, and the category as two
-                        ' digits. For 2018, "13", "001" and category 16 it is "20180000001300116".
-                        ' The codes go into the key unpadded, but the TCD and HCD columns
-                        ' normalise them through Val. So "5" and "05" give different keys for the
-                        ' same prefecture, and the update below finds its record by this key
-                        ' alone.
-                        castCHKKEY = DateTime.Parse(strupNen).ToString("yyyy") & "000000" & castTCD & JISYFDW2(2, intcnt) & Integer.Parse(castDIV).ToString("00")
+                        ' For 2018, "13", "001" and category 16 it is "20180000001300116". The
+                        ' insurer code goes into the key as three digits, so "5" and "005" give the
+                        ' same key.
+                        castCHKKEY = DateTime.Parse(strupNen).ToString("yyyy") & "000000" & castTCD & Val(JISYFDW2(2, intcnt)).ToString("000") & Integer.Parse(castDIV).ToString("00")
 
                         ' When ワーク有 returns False for this HCD in 保険者マスタ with SEL=1, the row is
                         ' skipped for this category and nothing is written.

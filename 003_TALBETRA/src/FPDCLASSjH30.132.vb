@@ -53,12 +53,10 @@ Partial Public Class FPDCLASSjH30
                         tcd = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                         hcd = カウンタ
                         年度_西暦 = DateTime.Parse(年度2).ToString("yyyy")
-                        ' The key joins the four-digit year, six zeros, the prefecture code as
-                        ' passed, the insurer code and the two-digit division. For year 2018,
-                        ' prefecture "13", insurer "123" and division 31, the key is
-                        ' "20180000001312331". The prefecture text is not reformatted here, unlike
-                        ' the TCD column, so "1" and "01" give different keys.
-                        CHKKEY = (年度_西暦 & "000000" & tcd & JISYFDW2(2, b) & Integer.Parse(hcd).ToString("00")).Replace("'", "''")
+                        ' For year 2018, prefecture "13", insurer "123" and division 31, the key is
+                        ' "20180000001312331". The insurer code goes into the key as three digits,
+                        ' so "5" and "005" give the same key.
+                        CHKKEY = (年度_西暦 & "000000" & tcd & Val(JISYFDW2(2, b)).ToString("000") & Integer.Parse(hcd).ToString("00")).Replace("'", "''")
 
                         ' Rows are written only for insurers whose code ワーク有 finds in 保険者マスタ under
                         ' SEL=1.

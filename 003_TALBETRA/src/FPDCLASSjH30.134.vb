@@ -51,11 +51,9 @@ Partial Public Class FPDCLASSjH30
 
                     Dim w変換後都道府県番号 As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     Dim w変換後支部番号 As String = "00"
-                    ' Key = year + "000000" + prefecture argument + raw HCD + "00". For example,
-                    ' 2030, "13" and "001" give "20300000001300100". The parts are not padded, so
-                    ' the key length follows the input widths. Both the UPDATE and the INSERT must
-                    ' build the key the same way.
-                    Dim wCHKKEY As String = DateTime.Parse(w年度).ToString("yyyy") & "000000" & w変換後都道府県番号 & JISYFDW2(2, p) & Integer.Parse(w変換後支部番号).ToString("00")
+                    ' For example, 2030, "13" and "001" give "20300000001300100". The insurer code
+                    ' goes into the key as three digits, so "5" and "005" give the same key.
+                    Dim wCHKKEY As String = DateTime.Parse(w年度).ToString("yyyy") & "000000" & w変換後都道府県番号 & Val(JISYFDW2(2, p)).ToString("000") & Integer.Parse(w変換後支部番号).ToString("00")
 
                     ' Insurers that are not in 保険者マスタ with SEL=1 are skipped without any message.
                     If ワーク有(JISYFDW2(2, p), "保険者マスタ", "HCD", "SEL=1") Then

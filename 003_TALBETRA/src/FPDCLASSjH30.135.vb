@@ -53,11 +53,9 @@ Partial Public Class FPDCLASSjH30
                     ' Fixed at "00". Integer.Parse then ToString("00") always yields "00", so
                     ' CHKKEY always ends in "00".
                     Dim 市町村番号 = "00"
-                    ' CHKKEY is the year, then "000000", the prefecture number as passed, field 2
-                    ' as passed, and "00". For example, 2018, "13" and "001" give
-                    ' "20180000001300100". Neither part is padded here, so the key's length
-                    ' depends on the widths the caller and the array supply.
-                    Dim CHKKEY = DateTime.Parse(年度).ToString("yyyy") & "000000" & 都道府県番号 & JISYFDW2(2, ii) & Integer.Parse(市町村番号).ToString("00")
+                    ' For example, 2018, "13" and "001" give "20180000001300100". The insurer code
+                    ' goes into the key as three digits, so "5" and "005" give the same key.
+                    Dim CHKKEY = DateTime.Parse(年度).ToString("yyyy") & "000000" & 都道府県番号 & Val(JISYFDW2(2, ii)).ToString("000") & Integer.Parse(市町村番号).ToString("00")
                     ' Single quotes are doubled so the key can sit inside a quoted SQL literal in
                     ' both the UPDATE and the INSERT.
                     Dim wCHKKEY As String = CStr(CHKKEY).Replace("'", "''")

@@ -118,7 +118,7 @@ Partial Public Class FPDCLASSjH30
                         Dim tcd = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                         Dim div As String = 事業
                         Dim kbn = g区分
-                        Dim wkey = Date.Parse(年度8).ToString("yyyy") & "000000" & tcd & JISYFDW2(2, k) & Integer.Parse(div).ToString("00")
+                        Dim wkey = Date.Parse(年度8).ToString("yyyy") & "000000" & tcd & Val(JISYFDW2(2, k)).ToString("000") & Integer.Parse(div).ToString("00")
 
                         If ワーク有(JISYFDW2(2, k), "保険者マスタ", "HCD", "SEL=1") Then
                             Dim wDATA1 As String() = ワーク参照1("JISYFDW2", "DATA[]", "様式=" & g様式 &

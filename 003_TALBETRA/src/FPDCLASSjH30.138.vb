@@ -49,12 +49,10 @@ Partial Public Class FPDCLASSjH30
                         ' number.
                         Dim WK_DIV As String = D
                         Dim WK_KBN As String = g区分
-                        ' The key is the four-digit year, six zeros, the prefecture number and the
-                        ' insurer code exactly as passed, and DIV padded to two digits. Year 2018,
-                        ' prefecture "13", insurer "001" and DIV 19 give "20180000001300119".
-                        ' Existing rows are found only by this text, so changing any part or its
-                        ' padding makes the update miss and a second row be inserted.
-                        Dim KeyValue As String = DateTime.Parse(WK_NENDO).ToString("yyyy") & "000000" & KennaiCode & JISYFDW2(2, J1) & Integer.Parse(WK_DIV).ToString("00")
+                        ' Year 2018, prefecture "13", insurer "001" and DIV 19 give
+                        ' "20180000001300119". The insurer code goes into the key as three digits,
+                        ' so "5" and "005" give the same key.
+                        Dim KeyValue As String = DateTime.Parse(WK_NENDO).ToString("yyyy") & "000000" & KennaiCode & Val(JISYFDW2(2, J1)).ToString("000") & Integer.Parse(WK_DIV).ToString("00")
 
                         '***** 検診の選択状態を取得する場合　*****
                         If ワーク有(JISYFDW2(2, J1), "保険者マスタ", "HCD", "SEL=1") Then
@@ -82,8 +80,8 @@ Partial Public Class FPDCLASSjH30
                             ' TCD is written as a number, so leading zeros are dropped, while the
                             ' key keeps the prefecture text as passed.
                             SQLWK = SQLWK & ",TCD = " & Val(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ)
-                            ' HCD is padded to three digits, so "7" becomes "007". The key uses
-                            ' the insurer cell unpadded.
+                            ' HCD is padded to three digits, so "7" becomes "007", as in the
+                            ' key.
                             SQLWK = SQLWK & ",HCD = " & Val(JISYFDW2(2, J1)).ToString("000")
                             SQLWK = SQLWK & ",DIV = " & WK_DIV
                             SQLWK = SQLWK & ",KBN = '" & SqlEscapeF12(g区分) & "'"

@@ -59,11 +59,10 @@ Partial Public Class FPDCLASSjH30
 
                     wTCD = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     wHCD = "00"
-                    ' CHKKEY is the year, six zeros, the prefecture code, the insurer code as
-                    ' given and "00". For example, year 2018, prefecture "13" and insurer "101"
-                    ' give "201800000013" & "10100". Unlike the HCD column, the insurer code here
-                    ' is not zero-padded.
-                    wDIV = DateTime.Parse(wNENDO).ToString("yyyy") & "000000" & wTCD & JISYFDW2(2, i) & Integer.Parse(wHCD).ToString("00")
+                    ' For example, year 2018, prefecture "13" and insurer "101" give "201800000013"
+                    ' & "10100". The insurer code goes into the key as three digits, so "5" and
+                    ' "005" give the same key.
+                    wDIV = DateTime.Parse(wNENDO).ToString("yyyy") & "000000" & wTCD & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(wHCD).ToString("00")
 
 
                     '================================================================ UPDATE

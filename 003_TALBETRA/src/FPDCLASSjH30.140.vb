@@ -78,7 +78,7 @@ Partial Public Class FPDCLASSjH30
                         ' number, so "1" equals 1.
                         work_hcd = cnt
                         'キー
-                        CHKKEY = Date.Parse(w_date).ToString("yyyy") & "000000" & hihokensya_kanri & JISYFDW2(2, i) & Integer.Parse(work_hcd).ToString("00")
+                        CHKKEY = Date.Parse(w_date).ToString("yyyy") & "000000" & hihokensya_kanri & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(work_hcd).ToString("00")
 
                         ' Rows whose column 2 is not found in the insurer master with SEL=1 get no
                         ' ledger row, and nothing records the skip.

@@ -57,12 +57,11 @@ Partial Public Class FPDCLASSjH30
                         ' s施設名Cd holds the category as text. The If chains below compare it with
                         ' numbers, which converts it back, and only 19 to 36 ever match.
                         s施設名Cd = intDivision
-                        ' The check key is the year, six zeros, the prefecture code, the insurer
-                        ' field as stored, and the two-digit category. For example, 2015, "40",
-                        ' "123" and 19 give "20150000004012319". It is the only condition of the
-                        ' update, so changing any part of it leaves existing rows unmatched and
-                        ' inserts new ones.
-                        strチェックキー = DateTime.Parse(strNenndo).ToString("yyyy") & "000000" & ken & JISYFDW2(2, i) & Integer.Parse(s施設名Cd).ToString("00")
+                        ' For example, 2015, "40", "123" and 19 give "20150000004012319". It is the
+                        ' only condition of the update, so changing any part of it leaves existing
+                        ' rows unmatched and inserts new ones. The insurer code goes into the key as
+                        ' three digits, so "5" and "005" give the same key.
+                        strチェックキー = DateTime.Parse(strNenndo).ToString("yyyy") & "000000" & ken & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(s施設名Cd).ToString("00")
 
                         '介護労働者確保 表16-7(1)～7(2) 参照テーブル
                         Dim str様式() As String
@@ -141,8 +140,8 @@ Partial Public Class FPDCLASSjH30
                             ' TCD is the numeric value of the prefecture code, so leading zeros
                             ' are dropped. The check key keeps the code exactly as passed in.
                             strSQL = strSQL & ",TCD = " & Val(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ)
-                            ' HCD is padded to three digits, so "7" gives 007. The check key uses
-                            ' the insurer field unpadded.
+                            ' HCD is padded to three digits, so "7" gives 007, as in the check
+                            ' key.
                             strSQL = strSQL & ",HCD = " & Val(JISYFDW2(2, i)).ToString("000")
                             strSQL = strSQL & ",DIV = " & intDivision
                             ' CHKKEY is rewritten with its own value, since the WHERE clause below

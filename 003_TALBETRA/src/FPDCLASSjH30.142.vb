@@ -46,10 +46,9 @@ Partial Public Class FPDCLASSjH30
                     処理年度 = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     実施月 = "00"
 
-                    ' The key is the 4-digit year, "000000", the prefecture number, the unpadded
-                    ' HCD text and "00", e.g. 2018, "13", "5" gives "201800000013500". Existing
-                    ' rows are found only if this format stays unchanged.
-                    Dim 最大キー As String = Date.Parse(wDate).ToString("yyyy") & "000000" & 処理年度 & JISYFDW2(2, i) & Integer.Parse(実施月).ToString("00")
+                    ' The insurer code goes into the key as three digits, so "5" and "005" give the
+                    ' same key.
+                    Dim 最大キー As String = Date.Parse(wDate).ToString("yyyy") & "000000" & 処理年度 & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(実施月).ToString("00")
                     ' Quotes are doubled because the key is placed inside SQL string literals.
                     Dim キー値 As String = 最大キー.Replace("'", "''")
                     ' The prefecture number is padded to two digits, e.g. "7" gives "07".

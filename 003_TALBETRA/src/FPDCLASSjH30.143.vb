@@ -136,10 +136,9 @@ Try
                 Dim w_todofukenbango As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 Dim w_shichosonbango As String = "00"
                 ' Example: year 2018, prefecture "13" and insurer "123" give "20180000001312300".
-                ' The prefecture and insurer parts are copied as typed, so "13" and "013" give
-                ' different keys even though TCD is stored as 13 either way. The UPDATE only finds
-                ' a row whose key was built from identical text.
-                Dim W_CHKKEY As String = DateTime.Parse(W_NENDO).ToString("yyyy") & "000000" & w_todofukenbango & JISYFDW2(2, [rem]) & Integer.Parse(w_shichosonbango).ToString("00")
+                ' The UPDATE only finds a row whose key was built from identical text. The insurer
+                ' code goes into the key as three digits, so "5" and "005" give the same key.
+                Dim W_CHKKEY As String = DateTime.Parse(W_NENDO).ToString("yyyy") & "000000" & w_todofukenbango & Val(JISYFDW2(2, [rem])).ToString("000") & Integer.Parse(w_shichosonbango).ToString("00")
 
                 ' A record is written only when ワーク有 returns True for its HCD against 保険者マスタ with
                 ' SEL=1. Other records are skipped with no message.

@@ -156,12 +156,11 @@ Partial Public Class FPDCLASSjH30
                         ' converts it back to a number.
                         Dim w_DIV As String = w_sDIV
                         ' CHKKEY is both the match key for the update and the value stored by the
-                        ' insert, so both must keep the same form. It joins the four-digit year,
-                        ' six zeros, the prefecture code, column 2 as it stands and the category
-                        ' in two digits. For example year 2018, prefecture "13", column 2 "001"
-                        ' and category 5 give "20180000001300105". Column 2 is used raw here but
-                        ' padded in HCD, so "1" and "001" give different keys for the same HCD.
-                        Dim w_KEY As String = Date.Parse(p実日付).ToString("yyyy") & "000000" & w_TCODE & JISYFDW2(2, w1_Cnt) & Integer.Parse(w_DIV).ToString("00")
+                        ' insert, so both must keep the same form. For example year 2018, prefecture
+                        ' "13", column 2 "001" and category 5 give "20180000001300105". The insurer
+                        ' code goes into the key as three digits, so "5" and "005" give the same
+                        ' key.
+                        Dim w_KEY As String = Date.Parse(p実日付).ToString("yyyy") & "000000" & w_TCODE & Val(JISYFDW2(2, w1_Cnt)).ToString("000") & Integer.Parse(w_DIV).ToString("00")
 
                         ' A row is written only when ワーク有 returns True for its column 2 value in
                         ' 保険者マスタ with SEL=1. Other insurers are skipped for every category.

@@ -52,12 +52,10 @@ Partial Public Class FPDCLASSjH30
                         ' back to a number, and ToString("00") keeps div two digits wide in the
                         ' key.
                         Dim w_DIV As String = div
-                        ' CHKKEY is the key that decides update or insert. It joins the four-digit
-                        ' year, six zeros, the prefecture code, the HCD text as read (not padded)
-                        ' and the two-digit div. Year 2030, TCD "13", HCD "001", div 19 gives
-                        ' "20300000001300119". The HCD column is padded but the key is not, so an
-                        ' insurer given once as "1" and once as "001" gets two different keys.
-                        Dim w_CHEKKEY As String = Date.Parse(w_Y).ToString("yyyy") & "000000" & w_TCD & JISYFDW2(2, j) & Integer.Parse(w_DIV).ToString("00")
+                        ' CHKKEY is the key that decides update or insert. Year 2030, TCD "13", HCD
+                        ' "001", div 19 gives "20300000001300119". The insurer code goes into the
+                        ' key as three digits, so "5" and "005" give the same key.
+                        Dim w_CHEKKEY As String = Date.Parse(w_Y).ToString("yyyy") & "000000" & w_TCD & Val(JISYFDW2(2, j)).ToString("000") & Integer.Parse(w_DIV).ToString("00")
 
                         ' A row whose HCD fails the ワーク有 check against 保険者マスタ with SEL=1 is
                         ' skipped for every div.

@@ -52,10 +52,9 @@ Partial Public Class FPDCLASSjH30
 
                     wHym = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     wHin = "00"
-                    ' Builds the key from the year, "000000", the prefecture, the raw insurer text
-                    ' and "00". For example, 2025, "13" and "123" give "20250000001312300". The
-                    ' padding used for TCD and HCD is not applied here.
-                    wChkSql = System.DateTime.Parse(bYMD).ToString("yyyy") & "000000" & wHym & JISYFDW2(2, row) & Integer.Parse(wHin).ToString("00")
+                    ' For example, 2025, "13" and "123" give "20250000001312300". The insurer code
+                    ' goes into the key as three digits, so "5" and "005" give the same key.
+                    wChkSql = System.DateTime.Parse(bYMD).ToString("yyyy") & "000000" & wHym & Val(JISYFDW2(2, row)).ToString("000") & Integer.Parse(wHin).ToString("00")
 
                     '//保険者番号が保険者マスタに登録されているか
                     If (ワーク有(JISYFDW2(2, row), "保険者マスタ", "HCD", "SEL=1")) Then

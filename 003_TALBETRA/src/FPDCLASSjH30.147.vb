@@ -63,12 +63,10 @@ Partial Public Class FPDCLASSjH30
                     ' "00".
                     Dim 保険者 As String = "00"
                     ' The key is the year, then "000000", then the prefecture text, then column 2
-                    ' as it stands, then "00". For example, 2019, "13" and "123" give
-                    ' "20190000001312300". Column 2 is not padded here, while HCD below is padded
-                    ' to three digits. The key matches an existing row only if column 2 arrives
-                    ' with the same text each run.
+                    ' as three digits, then "00". For example, 2019, "13" and "123" give
+                    ' "20190000001312300".
                     Dim 発生キー As String
-                    発生キー = Date.Parse(bDATE).ToString("yyyy") & "000000" & 都道府県 & JISYFDW2(2, ff) & Integer.Parse(保険者).ToString("00")
+                    発生キー = Date.Parse(bDATE).ToString("yyyy") & "000000" & 都道府県 & Val(JISYFDW2(2, ff)).ToString("000") & Integer.Parse(保険者).ToString("00")
 
                     ' Only insurers for which ワーク有 reports true against 保険者マスタ with SEL=1 are
                     ' written. Others are skipped before any SQL runs.

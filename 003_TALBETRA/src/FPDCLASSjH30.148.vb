@@ -51,11 +51,9 @@ Partial Public Class FPDCLASSjH30
                         ' REC 06-08 lookups match on the work row's own TCD in row 1 instead.
                         Dim wTCD As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                         Dim wDiv As String = i19
-                        ' The key is the year, six zeros, the prefecture code, the work row's HCD
-                        ' text as it stands, and the category in two digits. Year 2024, prefecture
-                        ' "13", HCD "5" and category 19 give "202400000013519". HCD is not padded
-                        ' here, so "5" and "005" give different keys.
-                        Dim wCHKKEY As String = System.DateTime.Parse(wYYYY).ToString("yyyy") & "000000" & wTCD & JISYFDW2(2, j) & Integer.Parse(wDiv).ToString("00")
+                        ' The insurer code goes into the key as three digits, so "5" and "005" give
+                        ' the same key.
+                        Dim wCHKKEY As String = System.DateTime.Parse(wYYYY).ToString("yyyy") & "000000" & wTCD & Val(JISYFDW2(2, j)).ToString("000") & Integer.Parse(wDiv).ToString("00")
 
                         ' An insurer is processed only when ワーク有 returns True for its code in
                         ' 保険者マスタ under SEL=1.
@@ -116,7 +114,7 @@ Partial Public Class FPDCLASSjH30
                             sqlS += ",TUKI = null"
                             sqlS += ",TCD = " & Val(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ)
                             ' HCD is written as a number padded to three digits, so "5" becomes
-                            ' 005, while CHKKEY keeps the raw text.
+                            ' 005, as in CHKKEY.
                             sqlS += ",HCD = " & Val(JISYFDW2(2, j)).ToString("000")
                             sqlS += ",DIV = " & wDiv
                             sqlS += ",CHKKEY = '" & wCHKKEY.Replace("'", "''") & "'"

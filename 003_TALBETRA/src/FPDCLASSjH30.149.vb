@@ -60,11 +60,10 @@ Partial Public Class FPDCLASSjH30
                     ssTCD = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     ssHCD = "00"
 
-                    ' The key is the four-digit year, six zeros, the prefecture code, the insurer
-                    ' code as stored and "00". For example, 2018, TCD "13" and HCD "123" give
-                    ' "20180000001312300". The HCD column itself gets the three-digit form, so a
-                    ' stored "12" and "012" produce different keys.
-                    sCHKKEY = (DateTime.Parse(sDATE).ToString("yyyy") & "000000" & ssTCD & JISYFDW2(2, iCntA) & Integer.Parse(ssHCD).ToString("00")).Replace("'", "''")
+                    ' For example, 2018, TCD "13" and HCD "123" give "20180000001312300". The
+                    ' insurer code goes into the key as three digits, so "5" and "005" give the same
+                    ' key.
+                    sCHKKEY = (DateTime.Parse(sDATE).ToString("yyyy") & "000000" & ssTCD & Val(JISYFDW2(2, iCntA)).ToString("000") & Integer.Parse(ssHCD).ToString("00")).Replace("'", "''")
 
                     ' Insurers are transferred only if their master entry is marked SEL=1.
                     If ワーク有(JISYFDW2(2, iCntA), "保険者マスタ", "HCD", "SEL=1") Then

@@ -60,7 +60,7 @@ Partial Public Class FPDCLASSjH30
                     'CHECK KEY
                     TJ_TCD = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     TJ_JYU = "00"
-                    Dim CHK_Key = Date.Parse(TDATE).ToString("yyyy") & "000000" & TJ_TCD & JISYFDW2(2, R1CNT) & Int32.Parse(TJ_JYU).ToString("00")
+                    Dim CHK_Key = Date.Parse(TDATE).ToString("yyyy") & "000000" & TJ_TCD & Val(JISYFDW2(2, R1CNT)).ToString("000") & Int32.Parse(TJ_JYU).ToString("00")
 
                     If ワーク有(JISYFDW2(2, R1CNT), "保険者マスタ", "HCD", "SEL=1") = True Then
                         '11月基準日

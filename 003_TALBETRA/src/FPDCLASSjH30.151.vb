@@ -66,7 +66,7 @@ Partial Public Class FPDCLASSjH30
                         Dim WW_KEY As String = System.DateTime.Parse(WS_NENDO).ToString("yyyy") &
                         "000000" &
                         WW_TCD &
-                        JISYFDW2(2, IDX) &
+                        Val(JISYFDW2(2, IDX)).ToString("000") &
                         Integer.Parse(WW_DIV).ToString("00")
 
                         '保険者マスタを読み、該当データがあった場合のみ処理をする

@@ -49,11 +49,10 @@ Partial Public Class FPDCLASSjH30
                     wNENDOS2 >= g開始年度 And wNENDOS2 <= g終了年度 Then
                         Dim TCD As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                         Dim DIV3 As String = DIV
-                        ' Example: year 2018, prefecture "13", insurer "001" and DIV 19 give
-                        ' "2018" & "000000" & "13" & "001" & "19" = "20180000001300119". The
-                        ' prefecture and insurer go in as given, not reformatted, so a differently
-                        ' padded code gives a different key.
-                        Dim wCHKEY As String = DateTime.Parse(wNENDOS2).ToString("yyyy") & "000000" & TCD & JISYFDW2(2, idx2) & Integer.Parse(DIV3).ToString("00")
+                        ' Example: year 2018, prefecture "13", insurer "001" and DIV 19 give "2018"
+                        ' & "000000" & "13" & "001" & "19" = "20180000001300119". The insurer code
+                        ' goes into the key as three digits, so "5" and "005" give the same key.
+                        Dim wCHKEY As String = DateTime.Parse(wNENDOS2).ToString("yyyy") & "000000" & TCD & Val(JISYFDW2(2, idx2)).ToString("000") & Integer.Parse(DIV3).ToString("00")
 
                         ' An insurer that fails the ワーク有 check against 保険者マスタ with SEL=1 gets no
                         ' row for any DIV.

@@ -45,11 +45,9 @@ Partial Public Class FPDCLASSjH30
                 If JISYFDW2(7, i) = "Y07025F" And JISYFDW2(3, i) = "01" And wNENDO >= g開始年度 And wNENDO <= g終了年度 Then
                     Dim wTCD As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     Dim wDIV As String = "00"
-                    ' This key is built as year, "000000", the prefecture code, the raw column-2
-                    ' insurer code and "00". For example, 2019, "13" and "005" give
-                    ' "20190000001300500". The update finds its row only by this key, so the key
-                    ' must be built the same way wherever the row is written.
-                    Dim wCHKK As String = DateTime.Parse(wNENDO).ToString("yyyy") & "000000" & wTCD & JISYFDW2(2, i) & Int32.Parse(wDIV).ToString("00")
+                    ' For example, 2019, "13" and "005" give "20190000001300500". The insurer code
+                    ' goes into the key as three digits, so "5" and "005" give the same key.
+                    Dim wCHKK As String = DateTime.Parse(wNENDO).ToString("yyyy") & "000000" & wTCD & Val(JISYFDW2(2, i)).ToString("000") & Int32.Parse(wDIV).ToString("00")
 
 
                     ' Insurers not found in 保険者マスタ with SEL=1 are skipped without notice.

@@ -59,12 +59,9 @@ Partial Public Class FPDCLASSjH30
                         ' DIV is fixed at "00", so there is one summary record per year, TCD and
                         ' HCD.
                         Dim DIV As String = "00" 'HCD必須
-                        ' CHKKEY is the four-digit year, six zeros, TCD, the raw HCD text and DIV
-                        ' as two digits. With year 2017, TCD "13" and HCD "5" it is "2017000000" &
-                        ' "13" & "5" & "00" = "20170000001350". The key uses HCD as imported,
-                        ' while the HCD column gets the zero-padded form, so "5" and "005" give
-                        ' different keys for the same insurer.
-                        Dim CHKKEY As String = DateTime.Parse(NENDO).ToString("yyyy") & "000000" & TCD & JISYFDW2(2, i) & Integer.Parse(DIV).ToString("00")
+                        ' The insurer code goes into the key as three digits, so "5" and "005" give
+                        ' the same key.
+                        Dim CHKKEY As String = DateTime.Parse(NENDO).ToString("yyyy") & "000000" & TCD & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(DIV).ToString("00")
                         ' Insurers for which ワーク有 does not return True are skipped without a write
                         ' and without an error.
                         If ワーク有(JISYFDW2(2, i), "保険者マスタ", "HCD", "SEL=1") = True Then

@@ -68,13 +68,10 @@ Partial Public Class FPDCLASSjH30
                         ' The category number is kept as text. The comparisons with integer
                         ' literals below convert it back to a number.
                         Dim DIV1 As String = 事業No
-                        ' The row key is the year, six zeros, the prefecture parameter as passed,
-                        ' the raw insurer text from column 2, and the category as two digits. For
-                        ' example, 2018, "13", "001" and 19 give "20180000001300119". Re-runs
-                        ' reach an existing row only if these texts are identical, so padding
-                        ' changes to the parameter or to column 2 create new rows instead of
-                        ' updating.
-                        Dim KEY1 As String = System.DateTime.Parse(WK1年度No).ToString("yyyy") & "000000" & TCD1 & JISYFDW2(2, i) & Int32.Parse(DIV1).ToString("00")
+                        ' For example, 2018, "13", "001" and 19 give "20180000001300119". The
+                        ' insurer code goes into the key as three digits, so "5" and "005" give the
+                        ' same key.
+                        Dim KEY1 As String = System.DateTime.Parse(WK1年度No).ToString("yyyy") & "000000" & TCD1 & Val(JISYFDW2(2, i)).ToString("000") & Int32.Parse(DIV1).ToString("00")
                         '保険者マスタ
                         If ワーク有(JISYFDW2(2, i), "保険者マスタ", "HCD", "SEL=1") Then
                             ' Index k here holds column k+8 of the row, so the 80 entries cover
@@ -202,7 +199,7 @@ Partial Public Class FPDCLASSjH30
                             ' while the key keeps the text as passed.
                             S = S & ",TCD = " & Val(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ)
                             ' The insurer is written zero-padded to three digits, for example "7"
-                            ' becomes 007, while the key uses column 2 unchanged.
+                            ' becomes 007, as in the key.
                             S = S & ",HCD = " & Val(JISYFDW2(2, i)).ToString("000")
                             S = S & ",DIV = " & 事業No
                             ' The key is rewritten with the same value it was matched on, so an

@@ -66,11 +66,10 @@ Partial Public Class FPDCLASSjH30
                     wHCD = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     wDIV = "00"
 
-                    ' For year 2018, prefecture "13" and insurer "123" this gives "2018" &
-                    ' "000000" & "13" & "123" & "00" = "20180000001312300". The insurer part
-                    ' is the field text as loaded, while the HCD column below is padded to
-                    ' three digits.
-                    wCHKKEY = DateTime.Parse(wNDATE).ToString("yyyy") & "000000" & wHCD & JISYFDW2(2, n) & Integer.Parse(wDIV).ToString("00")
+                    ' For year 2018, prefecture "13" and insurer "123" this gives "2018" & "000000"
+                    ' & "13" & "123" & "00" = "20180000001312300". The insurer code goes into the
+                    ' key as three digits, so "5" and "005" give the same key.
+                    wCHKKEY = DateTime.Parse(wNDATE).ToString("yyyy") & "000000" & wHCD & Val(JISYFDW2(2, n)).ToString("000") & Integer.Parse(wDIV).ToString("00")
 
                     '保険者マスタの対象のレコードのデータを取得
                     If ワーク有(JISYFDW2(2, n), "保険者マスタ", "HCD", "SEL=1") Then

@@ -79,13 +79,9 @@ Partial Public Class FPDCLASSjH30
                     '           固定で００
                     '----------------------------------------------
                     Dim s刷新年度 As String = Date.Parse(s開始年月日String).ToString("yyyy")
-                    ' The key is the year, six zeros, the prefecture, the raw HCD cell and the
-                    ' two-digit division. For example, 2018, "13", "5" and "00" give "2018" &
-                    ' "000000" & "13" & "5" & "00" = "201800000013500". The HCD part is the work
-                    ' cell as written, while the HCD column gets a zero-padded value. So "5" and
-                    ' "005" in the work data make different keys for the same insurer, and the key
-                    ' length changes with the length of the prefecture and HCD text.
-                    Dim sCHKKEY As String = s刷新年度 & "000000" & sTCD & JISYFDW2(2, i) & Integer.Parse(sDIV).ToString("00")
+                    ' The insurer code goes into the key as three digits, so "5" and "005" give the
+                    ' same key.
+                    Dim sCHKKEY As String = s刷新年度 & "000000" & sTCD & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(sDIV).ToString("00")
 
                     '----------------------------------------------
                     '保険者マスタがあれば作成する。

@@ -59,9 +59,9 @@ Partial Public Class FPDCLASSjH30
                         KBN = g区分
                         ' Together with KBN, this is the key the UPDATE matches on. For example,
                         ' year 2018, prefecture "13", insurer "123" and DIV 19 give "2018" &
-                        ' "000000" & "13" & "123" & "19" = "20180000001312319". The prefecture
-                        ' text goes in as passed, while the TCD column stores its Val.
-                        CHKKEY = Date.Parse(西暦日付).ToString("yyyy") & "000000" & TCD & JISYFDW2(2, i) & Integer.Parse(HCD).ToString("00")
+                        ' "000000" & "13" & "123" & "19" = "20180000001312319". The insurer code
+                        ' goes into the key as three digits, so "5" and "005" give the same key.
+                        CHKKEY = Date.Parse(西暦日付).ToString("yyyy") & "000000" & TCD & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(HCD).ToString("00")
 
 
                         Dim O1() As String

@@ -57,13 +57,11 @@ Partial Public Class FPDCLASSjH30
                     gKEY1 = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     gKEY2 = "00"
                     gKEY3 = gKBN
-                    ' CHKKEY is the year, six zeros, the prefecture code as passed, the insurer
-                    ' code as held in the array, then "00". For example, year 2025, prefecture
-                    ' "13" and insurer "001" give "20250000001300100". The insurer code is not
-                    ' padded here, so a differently padded code in the array produces a different
-                    ' key and a new row.
+                    ' For example, year 2025, prefecture "13" and insurer "001" give
+                    ' "20250000001300100". The insurer code goes into the key as three digits, so
+                    ' "5" and "005" give the same key.
                     gKEY4 = Date.Parse(基準日).ToString("yyyy") & "000000" &
-                            gKEY1 & JISYFDW2(2, L) &
+                            gKEY1 & Val(JISYFDW2(2, L)).ToString("000") &
                             Integer.Parse(gKEY2).ToString("00")
 
                     ' A row is written only for insurers that pass this check against 保険者マスタ with

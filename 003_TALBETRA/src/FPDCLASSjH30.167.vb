@@ -52,11 +52,10 @@ Partial Public Class FPDCLASSjH30
                         ' but is written as 1 in TCD.
                         Dim h都道府県番号 As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                         Dim h分割No As String = DIV
-                        ' CHKKEY is the four-digit year, then "000000", the prefecture number, the
-                        ' raw insurer field and the two-digit division. For example 2011, "13",
-                        ' "001" and division 5 give "20110000001300105". This key is the only
-                        ' match criterion for the update.
-                        Dim h連番 As String = System.DateTime.Parse(h年度).ToString("yyyy") & "000000" & h都道府県番号 & JISYFDW2(2, I) & Integer.Parse(h分割No).ToString("00")
+                        ' For example 2011, "13", "001" and division 5 give "20110000001300105".
+                        ' This key is the only match criterion for the update. The insurer code goes
+                        ' into the key as three digits, so "5" and "005" give the same key.
+                        Dim h連番 As String = System.DateTime.Parse(h年度).ToString("yyyy") & "000000" & h都道府県番号 & Val(JISYFDW2(2, I)).ToString("000") & Integer.Parse(h分割No).ToString("00")
                         '2011/02/16 追加
                         If ワーク有(JISYFDW2(2, I), "保険者マスタ", "HCD", "SEL=1") = True Then
                             ' Records 02, 03 and 04 for the same year, prefecture and insurer are

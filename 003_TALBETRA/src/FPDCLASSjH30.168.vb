@@ -37,11 +37,9 @@ Partial Public Class FPDCLASSjH30
 
                         wTCD = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                         wDIV = i年度
-                        ' Example: year 2030, wTCD "01", column 2 "005" and DIV 19 give
-                        ' "20300000000100519". wTCD and column 2 go into the key as given, while
-                        ' the TCD and HCD columns are zero-padded. The key therefore lines up with
-                        ' those columns only when the inputs are already padded.
-                        wCHKKEY = Date.Parse(W年度).ToString("yyyy") & "000000" & wTCD & JISYFDW2(2, i) & Integer.Parse(wDIV).ToString("00")
+                        ' The insurer code goes into the key as three digits, so "5" and "005" give
+                        ' the same key.
+                        wCHKKEY = Date.Parse(W年度).ToString("yyyy") & "000000" & wTCD & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(wDIV).ToString("00")
 
                         '/*├─────────────────────────────────────┤ */
                         '/*│      項目設定（項目06、項目07、項目08）      │ */

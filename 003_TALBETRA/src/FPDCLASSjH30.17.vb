@@ -29,7 +29,7 @@ Partial Public Class FPDCLASSjH30
 
                     szTCD = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     sz保険者番号 = "00"
-                    szチェックキー = Date.Parse(VALID_F).ToString("yyyy") & "000000" & szTCD & JISY05W1(2, I) & Integer.Parse(sz保険者番号).ToString("00")
+                    szチェックキー = Date.Parse(VALID_F).ToString("yyyy") & "000000" & szTCD & Val(JISY05W1(2, I)).ToString("000") & Integer.Parse(sz保険者番号).ToString("00")
 
                     strSQL = ""
                     strSQL = strSQL & "UPDATE JISY05"

@@ -53,11 +53,10 @@ Partial Public Class FPDCLASSjH30
                     Dim KEY_TCD As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     Dim KEY_HCD As String = "00"
                     Dim KEY_KBN As String = g区分
-                    ' The key joins the four-digit year, six zeros, the prefecture code as passed
-                    ' in, the insurer code as read and "00". With year 2018, prefecture "13" and
-                    ' insurer "001" the key is "20180000001300100". Both codes go in as raw text,
-                    ' so "1" and "01" give different keys and will not find each other's row.
-                    Dim KEY_CHKKEY As String = Date.Parse(処理年月).ToString("yyyy") & "000000" & KEY_TCD & JISYFDW2(2, i) & Integer.Parse(KEY_HCD).ToString("00")
+                    ' With year 2018, prefecture "13" and insurer "001" the key is
+                    ' "20180000001300100". The insurer code goes into the key as three digits, so
+                    ' "5" and "005" give the same key.
+                    Dim KEY_CHKKEY As String = Date.Parse(処理年月).ToString("yyyy") & "000000" & KEY_TCD & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(KEY_HCD).ToString("00")
                     ' Rows are written only when this check on 保険者マスタ with SEL=1 returns True.
                     ' Other insurers are skipped without notice.
                     If ワーク有(JISYFDW2(2, i), "保険者マスタ", "HCD", "SEL=1") = True Then

@@ -128,12 +128,11 @@ Partial Public Class FPDCLASSjH30
                         ' WDIV is text, and the If chains compare it against integers numerically.
                         Dim WDIV As String = li
                         Dim WKBN As String = g区分
-                        ' CHKKEY is the four-digit year, six zeros, the prefecture text, the
-                        ' insurer text and a two-digit division. For example, 2018, "13", "001"
-                        ' and division 5 give "20180000001300105". The codes go in as given, so
-                        ' "1" and "001" make different keys even though the HCD column stores the
-                        ' same number.
-                        Dim WCHKKEY As String = Date.Parse(WNENDO1).ToString("yyyy") & "000000" & WTCD & JISYFDW2(2, i) & Integer.Parse(WDIV).ToString("00")
+                        ' CHKKEY is the four-digit year, six zeros, the prefecture text, the insurer
+                        ' text and a two-digit division. For example, 2018, "13", "001" and division
+                        ' 5 give "20180000001300105". The insurer code goes into the key as three
+                        ' digits, so "5" and "005" give the same key.
+                        Dim WCHKKEY As String = Date.Parse(WNENDO1).ToString("yyyy") & "000000" & WTCD & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(WDIV).ToString("00")
                         ' Only insurers for which ワーク有 finds the code in 保険者マスタ with SEL=1 are
                         ' written. Others are skipped without error.
                         If ワーク有(JISYFDW2(2, i), "保険者マスタ", "HCD", "SEL=1") = True Then

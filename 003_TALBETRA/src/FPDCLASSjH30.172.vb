@@ -50,7 +50,7 @@ Partial Public Class FPDCLASSjH30
                         Dim targetDIV As String = DIV
                         Dim target区分 As String = g区分
                         '各種条件でデータ有無をチェック
-                        Dim targetCHKKEY As String = Date.Parse(調査年度).ToString("yyyy") & "000000" & targetコード & JISYFDW2(2, i) & Integer.Parse(targetDIV).ToString("00")
+                        Dim targetCHKKEY As String = Date.Parse(調査年度).ToString("yyyy") & "000000" & targetコード & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(targetDIV).ToString("00")
                         ' Only rows whose insurer passes the master check are moved. Other rows
                         ' are skipped silently for every division.
                         If ワーク有(JISYFDW2(2, i), "保険者マスタ", "HCD", "SEL=1") Then

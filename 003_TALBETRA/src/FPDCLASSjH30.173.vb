@@ -35,7 +35,7 @@ Partial Public Class FPDCLASSjH30
                     Dim bHCD As String = "00"
                     Dim bKBN As String = g区分
                     Dim bCK As String = DateTime.Parse(年度).ToString("yyyy") & "000000" & _
-                                    bTCD & JISYFDW2(2, r) & Integer.Parse(bHCD).ToString("00")
+                                    bTCD & Val(JISYFDW2(2, r)).ToString("000") & Integer.Parse(bHCD).ToString("00")
 
                     If ワーク有(JISYFDW2(2, r), "保険者マスタ", "HCD", "SEL=1") Then
                         Dim 前期補助(), 後期補助(), 補助(), 補助後() As String

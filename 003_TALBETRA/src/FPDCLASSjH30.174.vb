@@ -86,12 +86,10 @@ Partial Public Class FPDCLASSjH30
                         ' vDIV holds k as text, "1" to "18". Option Strict Off lets it be compared
                         ' with the numbers in the selections below.
                         CHKKEY = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ : vDIV = k
-                        ' The key joins the four-digit year, six zeros, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ and column
-                        ' 2 exactly as given, and the two-digit category. For example, year 2018,
-                        ' "13", insurer "101" and k = 5 give "20180000001310105". The middle parts
-                        ' are joined unpadded, so their lengths must stay fixed for keys of
-                        ' different insurers and areas to stay distinct.
-                        vUnenNo = DateTime.Parse(sDate).ToString("yyyy") & "000000" & CHKKEY & JISYFDW2(2, j) & Integer.Parse(vDIV).ToString("00")
+                        ' For example, year 2018, "13", insurer "101" and k = 5 give
+                        ' "20180000001310105". The insurer code goes into the key as three digits,
+                        ' so "5" and "005" give the same key.
+                        vUnenNo = DateTime.Parse(sDate).ToString("yyyy") & "000000" & CHKKEY & Val(JISYFDW2(2, j)).ToString("000") & Integer.Parse(vDIV).ToString("00")
 
                         ' An insurer rejected by ワーク有 against 保険者マスタ with SEL=1 is skipped for
                         ' every category.

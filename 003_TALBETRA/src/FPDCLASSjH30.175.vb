@@ -57,13 +57,11 @@ Partial Public Class FPDCLASSjH30
                     If JISYFDW2(7, cnt) = "Y07032F" And JISYFDW2(3, cnt) = "05" And 年度 >= g開始年度 And 年度 <= g終了年度 Then
                         w市町村周期 = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                         種別 = CStr(div)
-                        ' CHKKEY is the match key for update-or-insert. It joins the four-digit
-                        ' year, six zeros, the prefecture argument as passed, the raw HCD text and
-                        ' the two-digit category. For example, year 2023, prefecture "13", HCD
-                        ' "101" and category 21 give "20230000001310121". The argument and HCD go
-                        ' in unpadded, while the TCD and HCD columns are normalised, so callers
-                        ' must pass the same text on every run for an existing row to be found.
-                        chkkey = DateTime.Parse(年度).ToString("yyyy") & "000000" & w市町村周期 & JISYFDW2(2, cnt) & Integer.Parse(種別).ToString("00")
+                        ' CHKKEY is the match key for update-or-insert. For example, year 2023,
+                        ' prefecture "13", HCD "101" and category 21 give "20230000001310121". The
+                        ' insurer code goes into the key as three digits, so "5" and "005" give the
+                        ' same key.
+                        chkkey = DateTime.Parse(年度).ToString("yyyy") & "000000" & w市町村周期 & Val(JISYFDW2(2, cnt)).ToString("000") & Integer.Parse(種別).ToString("00")
                         ' Only insurers for which ワーク有 returns True on 保険者マスタ with SEL=1 get rows.
                         ' Others are skipped for every category.
                         If ワーク有(JISYFDW2(2, cnt), "保険者マスタ", "HCD", "SEL=1") Then

@@ -38,10 +38,10 @@ Partial Public Class FPDCLASSjH30
 
                     Dim sTCD_W As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     Dim sHCD_W As String = "00"
-                    ' The key is the year, "000000", the prefecture code as passed, the raw HCD,
-                    ' then "00". For example 2019, "13" and "001" give "20190000001300100". The
-                    ' UPDATE and the INSERT must use the same key.
-                    Dim sCHKKEY As String = (Date.Parse(sCHK_NENDO).ToString("yyyy")) & "000000" & sTCD_W & Me.JISYFDW2(2, I) & Integer.Parse(sHCD_W).ToString("00")
+                    ' The key is the year, "000000", the prefecture code as passed, the HCD as
+                    ' three digits, then "00". For example 2019, "13" and "001" give
+                    ' "20190000001300100". The UPDATE and the INSERT must use the same key.
+                    Dim sCHKKEY As String = (Date.Parse(sCHK_NENDO).ToString("yyyy")) & "000000" & sTCD_W & Val(Me.JISYFDW2(2, I)).ToString("000") & Integer.Parse(sHCD_W).ToString("00")
                     Dim sCHKKEY_SQL As String = sCHKKEY.Replace("'", "''")
                     ' Val drops leading zeros, e.g. "01" gives "1". The key above keeps the raw
                     ' text instead.

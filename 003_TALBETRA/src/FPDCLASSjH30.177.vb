@@ -47,7 +47,7 @@ Partial Public Class FPDCLASSjH30
 
                     Dim wTCD As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     Dim wDIV As String = "00"
-                    Dim wCHKKEY As String = DateTime.Parse(日年度).ToString("yyyy") & "000000" & wTCD & JISYFDW2(2, ICNT) & Integer.Parse(wDIV).ToString("00")
+                    Dim wCHKKEY As String = DateTime.Parse(日年度).ToString("yyyy") & "000000" & wTCD & Val(JISYFDW2(2, ICNT)).ToString("000") & Integer.Parse(wDIV).ToString("00")
 
                     If ワーク有(JISYFDW2(2, ICNT), "保険者マスタ", "HCD", "SEL=1") = True Then
 

@@ -74,12 +74,10 @@ Partial Public Class FPDCLASSjH30
                         ' w_DIV is held as a string. The comparisons with 1 to 18 below convert it
                         ' back to a number.
                         w_DIV = SEQ
-                        ' Key layout: four-digit year, six literal zeros, TCD, the HCD text as it
-                        ' appears in column 2, then DIV as two digits. For example, year 2030, TCD
-                        ' "13", HCD "001" and DIV 5 give "20300000001300105". The HCD column
-                        ' written below is zero-padded, but this key is not, so the key only lines
-                        ' up when the work data already holds the padded form.
-                        w_ChkKey = Date.Parse(w_NengetuDate).ToString("yyyy") & "000000" & w_TCD & JISYFDW2(2, I) & Integer.Parse(w_DIV).ToString("00")
+                        ' For example, year 2030, TCD "13", HCD "001" and DIV 5 give
+                        ' "20300000001300105". The insurer code goes into the key as three digits,
+                        ' so "5" and "005" give the same key.
+                        w_ChkKey = Date.Parse(w_NengetuDate).ToString("yyyy") & "000000" & w_TCD & Val(JISYFDW2(2, I)).ToString("000") & Integer.Parse(w_DIV).ToString("00")
 
                         ' Nothing is written for an insurer unless the 保険者マスタ check with SEL=1
                         ' passes.

@@ -45,11 +45,10 @@ Partial Public Class FPDCLASSjH30
 
                     wTCD = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     wHCD = "00"
-                    ' The key is year + "000000" + prefecture + insurer code + "00". For year
-                    ' 2018, prefecture "13" and insurer "001" it is "20180000001300100". The
-                    ' insurer part is the text as read, not the three-digit padded value written
-                    ' to HCD.
-                    wCHKKEY = DateTime.Parse(w処理日).ToString("yyyy") & "000000" & wTCD & JISYFDW2(2, i) & Integer.Parse(wHCD).ToString("00")
+                    ' The key is year + "000000" + prefecture + insurer code + "00". For year 2018,
+                    ' prefecture "13" and insurer "001" it is "20180000001300100". The insurer code
+                    ' goes into the key as three digits, so "5" and "005" give the same key.
+                    wCHKKEY = DateTime.Parse(w処理日).ToString("yyyy") & "000000" & wTCD & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(wHCD).ToString("00")
 
                     ' Insurers not in the master for this prefecture with SEL=1 are skipped
                     ' silently, and no row is written for them.

@@ -53,10 +53,10 @@ Partial Public Class FPDCLASSjH30
                     TCD = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     HCD = JISYFDW2(2, J)
                     DIV = "00"
-                    ' With year 2018, TCD "13", HCD "001" and DIV "00", the key is "2018" &
-                    ' "000000" & "13" & "001" & "00". HCD is taken here as raw text, not in the
-                    ' zero-padded form used for the HCD column.
-                    CHKKEY = Date.Parse(NENDO).ToString("yyyy") & "000000" & TCD & JISYFDW2(2, J) & Integer.Parse(DIV).ToString("00")
+                    ' With year 2018, TCD "13", HCD "001" and DIV "00", the key is "2018" & "000000"
+                    ' & "13" & "001" & "00". The insurer code goes into the key as three digits, so
+                    ' "5" and "005" give the same key.
+                    CHKKEY = Date.Parse(NENDO).ToString("yyyy") & "000000" & TCD & Val(JISYFDW2(2, J)).ToString("000") & Integer.Parse(DIV).ToString("00")
 
                     ' Only insurers marked SEL=1 in the 保険者マスタ work table are written.
                     If ワーク有(JISYFDW2(2, J), "保険者マスタ", "HCD", "SEL=1") Then

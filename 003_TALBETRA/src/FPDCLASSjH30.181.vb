@@ -140,12 +140,10 @@ Partial Public Class FPDCLASSjH30
                     Dim 都道府県番号 As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
 
                     Dim 暦月 As String = "00"
-                    ' The key is built from the four-digit year, six zeros, the prefecture number
-                    ' and insurer code exactly as passed in, and a two-digit month. For example,
-                    ' year 2018, prefecture "13" and insurer "005" give "20180000001300500". These
-                    ' parts are not padded, unlike the TCD and HCD columns, so "5" and "005"
-                    ' produce different keys and therefore different rows.
-                    Dim key As String = DateTime.Parse(年度).ToString("yyyy") & "000000" & 都道府県番号 & JISYFDW2(2, i) & Integer.Parse(暦月).ToString("00")
+                    ' For example, year 2018, prefecture "13" and insurer "005" give
+                    ' "20180000001300500". The insurer code goes into the key as three digits, so
+                    ' "5" and "005" give the same key.
+                    Dim key As String = DateTime.Parse(年度).ToString("yyyy") & "000000" & 都道府県番号 & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(暦月).ToString("00")
 
                     ' 保険者マスタに 入力した保険者が登録されているかチェック
                     If ワーク有(JISYFDW2(2, i), "保険者マスタ", "HCD", "SEL=1") = True Then
@@ -171,7 +169,7 @@ Partial Public Class FPDCLASSjH30
                         sSQL = sSQL & ",TUKI = null"
                         sSQL = sSQL & ",TCD = " & Val(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ).ToString("00")
                         ' The insurer code is zero-padded to three digits here, so "5" becomes
-                        ' "005", while the key keeps the text unchanged.
+                        ' "005", as in the key.
                         sSQL = sSQL & ",HCD = " & Val(JISYFDW2(2, i)).ToString("000")
                         sSQL = sSQL & ",DIV = " & "00"
                         sSQL = sSQL & ",CHKKEY = '" & key.Replace("'", "''") & "'"

@@ -87,14 +87,11 @@ Partial Public Class FPDCLASSjH30
                         ' convert it back to a number under Option Strict Off, and Integer.Parse
                         ' above pads it to two digits for the key.
                         Dim m事業分類 As String = 事業分類
-                        ' CHKKEY is the key the UPDATE matches on. It is built from the four-digit
-                        ' year, six zeros, the prefecture number, column 2 as stored, and a
-                        ' two-digit category. Example: year 2018, prefecture "13", column 2 "005"
-                        ' and category 3 give "20180000001300503". Column 2 goes into the key
-                        ' unchanged but is re-padded with ToString("000") for HCD. A later run
-                        ' therefore matches an earlier row only if column 2 is written the same
-                        ' way each time.
-                        Dim m識別値 As String = DateTime.Parse(m年度).ToString("yyyy") & "000000" & m都道府県番号 & JISYFDW2(2, Ctr) & Integer.Parse(m事業分類).ToString("00")
+                        ' CHKKEY is the key the UPDATE matches on. Example: year 2018, prefecture
+                        ' "13", column 2 "005" and category 3 give "20180000001300503". The insurer
+                        ' code goes into the key as three digits, so "5" and "005" give the same
+                        ' key.
+                        Dim m識別値 As String = DateTime.Parse(m年度).ToString("yyyy") & "000000" & m都道府県番号 & Val(JISYFDW2(2, Ctr)).ToString("000") & Integer.Parse(m事業分類).ToString("00")
                         ' Rows whose HCD fails the ワーク有 check against 保険者マスタ with SEL=1 are
                         ' skipped without any message and write nothing.
                         If ワーク有(JISYFDW2(2, Ctr), "保険者マスタ", "HCD", "SEL=1") = True Then

@@ -64,10 +64,9 @@ Partial Public Class FPDCLASSjH30
                         Dim W都道府県番号 As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                         Dim W項番 As String = tIdx
                         ' Example: year 2023, prefecture "13", HCD "101", item 19 gives
-                        ' "20230000001310119". The prefecture and HCD go in as raw text, while the
-                        ' TCD and HCD columns are written through Val, so "01" in the key is
-                        ' stored as TCD 1.
-                        Dim wKEY As String = Date.Parse(W年度).ToString("yyyy") & "000000" & W都道府県番号 & JISYFDW2(2, i) & Integer.Parse(W項番).ToString("00")
+                        ' "20230000001310119". The insurer code goes into the key as three digits,
+                        ' so "5" and "005" give the same key.
+                        Dim wKEY As String = Date.Parse(W年度).ToString("yyyy") & "000000" & W都道府県番号 & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(W項番).ToString("00")
 
                         ' A record is written only when ワーク有 returns True for its HCD against
                         ' 保険者マスタ with SEL=1. Otherwise the record is skipped without error.

@@ -50,10 +50,10 @@ Partial Public Class FPDCLASSjH30
                     t保険者番号 = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ ' 都道府県番号
                     t連番 = "00" ' 市町村通番
                     t年度 = Date.Parse(t作成年).ToString("yyyy")
-                    ' Example: year 2017, prefecture "13", HCD "201" gives "2017" & "000000" &
-                    ' "13" & "201" & "00" = "20170000001320100". The prefecture argument goes into
-                    ' the key as given, while the TCD column stores it padded to two digits.
-                    tCHKKEY = t年度 & "000000" & t保険者番号 & JISYFDW2(2, i) & Integer.Parse(t連番).ToString("00")
+                    ' Example: year 2017, prefecture "13", HCD "201" gives "2017" & "000000" & "13"
+                    ' & "201" & "00" = "20170000001320100". The insurer code goes into the key as
+                    ' three digits, so "5" and "005" give the same key.
+                    tCHKKEY = t年度 & "000000" & t保険者番号 & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(t連番).ToString("00")
 
                     If ワーク有(JISYFDW2(2, i), "保険者マスタ", "HCD", "SEL=1") = True Then
                         ' All four sections are looked up with the same year, TCD and HCD as the

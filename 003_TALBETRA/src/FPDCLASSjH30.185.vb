@@ -85,12 +85,10 @@ Partial Public Class FPDCLASSjH30
 
                     wTCD = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     wDIV = "00"
-                    ' The key is the year, six zeros, the prefecture code as passed in, column 2
-                    ' as read, and DIV as two digits. For example, year 2018, prefecture "13" and
-                    ' HCD "001" give "20180000001300100". The raw texts go into the key while TCD
-                    ' and HCD below are re-padded, so "1" and "01" make different keys for rows
-                    ' that store the same padded codes.
-                    wCHKKEY = DateTime.Parse(wNENDO).ToString("yyyy") & "000000" & wTCD & JISYFDW2(2, r) & Integer.Parse(wDIV).ToString("00")
+                    ' For example, year 2018, prefecture "13" and HCD "001" give
+                    ' "20180000001300100". The insurer code goes into the key as three digits, so
+                    ' "5" and "005" give the same key.
+                    wCHKKEY = DateTime.Parse(wNENDO).ToString("yyyy") & "000000" & wTCD & Val(JISYFDW2(2, r)).ToString("000") & Integer.Parse(wDIV).ToString("00")
                     ' Rows whose HCD fails this master check on SEL=1 are skipped with no write
                     ' and no error, so they never reach JISY0823.
                     If ワーク有(JISYFDW2(2, r), "保険者マスタ", "HCD", "SEL=1") = True Then

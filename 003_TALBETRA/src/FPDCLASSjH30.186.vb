@@ -109,7 +109,7 @@ Partial Public Class FPDCLASSjH30
                     If JISYFDW2(7, j) = "Y07035F" And JISYFDW2(3, j) = "01" And NENDO >= g開始年度 And NENDO <= g終了年度 Then
                         Dim wTCD As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                         Dim wDIV As String = i
-                        Dim CHKKEY As String = DateTime.Parse(NENDO).ToString("yyyy") & "000000" & wTCD & JISYFDW2(2, j) & Integer.Parse(wDIV).ToString("00")
+                        Dim CHKKEY As String = DateTime.Parse(NENDO).ToString("yyyy") & "000000" & wTCD & Val(JISYFDW2(2, j)).ToString("000") & Integer.Parse(wDIV).ToString("00")
                         If ワーク有(JISYFDW2(2, j), "保険者マスタ", "HCD", "SEL=1") Then
                             '保険者情報(Y07035F)
                             Dim kojin3() As String = ワーク参照1("JISYFDW2", "DATA[]", "様式=Y07035F AND REC=02 AND NENDO=" & JISYFDW2(0, j) & " AND TCD=" & JISYFDW2(1, j) & " AND HCD=" & JISYFDW2(2, j), j + 1)

@@ -55,9 +55,9 @@ Partial Public Class FPDCLASSjH30
                     ytcd = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     yhcd = "00"
                     ' Example: year 2018, prefecture "13" and HCD "123" give "20180000001312300".
-                    ' The prefecture and HCD go in as given, so leading zeros or padding change
-                    ' the key, even though the TCD and HCD columns are written normalised.
-                    ychkkey = Date.Parse(ynendo).ToString("yyyy") & "000000" & ytcd & JISYFDW2(2, r1) & Integer.Parse(yhcd).ToString("00")
+                    ' The insurer code goes into the key as three digits, so "5" and "005" give the
+                    ' same key.
+                    ychkkey = Date.Parse(ynendo).ToString("yyyy") & "000000" & ytcd & Val(JISYFDW2(2, r1)).ToString("000") & Integer.Parse(yhcd).ToString("00")
 
                     ' Rows whose HCD fails this check are skipped, and nothing is written for
                     ' them.

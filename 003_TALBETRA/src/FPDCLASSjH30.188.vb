@@ -87,14 +87,14 @@ Partial Public Class FPDCLASSjH30
                    wYYYYMM2 <= g終了年度 Then
                     w都道府県コード = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     w支所コード = "00"
-                    ' Key layout is year, six zeros, the prefecture parameter, the insurer code as
-                    ' read from field 2, and a two-digit branch. For example, year 2019,
-                    ' prefecture "13" and insurer "123" give "20190000001312300". The prefecture
-                    ' part comes from the parameter, not from field 1 of the row.
+                    ' Key layout is year, six zeros, the prefecture parameter, the insurer code
+                    ' from field 2 as three digits, and a two-digit branch. For example, year
+                    ' 2019, prefecture "13" and insurer "123" give "20190000001312300". The
+                    ' prefecture part comes from the parameter, not from field 1 of the row.
                     Dim wsheetkey As String = Date.Parse(wYYYYMM2).ToString("yyyy") &
                                               "000000" &
                                               w都道府県コード &
-                                              JISYFDW2(2, i) &
+                                              Val(JISYFDW2(2, i)).ToString("000") &
                                               Integer.Parse(w支所コード).ToString("00")
                     '------------------------------------------------------
                     '保険者　が　存在　するか？

@@ -120,14 +120,14 @@ Partial Public Class FPDCLASSjH30
 
                             ' This is the row number, 1 to 18. In the key below it is padded to
                             ' two digits. The key is yyyy, six zeros, the prefecture number, the
-                            ' raw HCD text and the row number. For year 2018, prefecture "13", HCD
-                            ' "5" and row 3, the key is "201800000013503". Two records with the
+                            ' HCD as three digits and the row number. For year 2018, prefecture "13",
+                            ' HCD "5" and row 3, the key is "20180000001300503". Two records with the
                             ' same year, prefecture and HCD produce the same key, so the later one
                             ' overwrites the earlier.
                             strKEY = intLoopF07036F11
 
                             '重複を除く
-                            strNENDO = Date.Parse(str年度日).ToString("yyyy") & "000000" & str事業所番号 & JISYFDW2(2, intCount) & Integer.Parse(strKEY).ToString("00")
+                            strNENDO = Date.Parse(str年度日).ToString("yyyy") & "000000" & str事業所番号 & Val(JISYFDW2(2, intCount)).ToString("000") & Integer.Parse(strKEY).ToString("00")
                             ' Records whose HCD fails this ワーク有 check are skipped for every row.
                             If ワーク有(JISYFDW2(2, intCount), "保険者マスタ", "HCD", "SEL=1") = True Then
                                 ' The REC 02, 03 and 04 rows are matched on the same NENDO, TCD
@@ -169,8 +169,8 @@ Partial Public Class FPDCLASSjH30
                                 strSQL = strSQL & "NENDO = '" & str年度日 & "'"
                                 strSQL = strSQL & ",TUKI = " & "null"
                                 strSQL = strSQL & ",TCD = " & str事業所番号
-                                ' HCD is stored zero-padded, for example "5" becomes "005". CHKKEY
-                                ' uses the raw text, so HCD "5" and "005" give different keys.
+                                ' HCD is stored zero-padded, for example "5" becomes "005", as in
+                                ' CHKKEY.
                                 strSQL = strSQL & ",HCD = " & Val(JISYFDW2(2, intCount)).ToString("000")
                                 ' DIV records which of the 18 rows this is. The same value ends
                                 ' CHKKEY.

@@ -50,12 +50,9 @@ Partial Public Class FPDCLASSjH30
                     ' "01".
                     Dim strDIV As String = 1
                     ' The UPDATE matches on CHKKEY alone, so this key identifies a yearly record.
-                    ' It is the year, six zeros, the prefecture as passed, the insurer code as
-                    ' read from the row, and DIV as two digits. Example: year 2018, prefecture
-                    ' "13" and insurer "5" give "2018" & "000000" & "13" & "5" & "01" =
-                    ' "201800000013501". The insurer part is the raw text while the HCD column is
-                    ' padded, so "5" and "005" give different keys.
-                    Dim strCHKKEY As String = (Date.Parse(s和暦年度).ToString("yyyy") & "000000" & strTCD & JISYFDW2(2, i) & Integer.Parse(strDIV).ToString("00"))
+                    ' The insurer code goes into the key as three digits, so "5" and "005" give the
+                    ' same key.
+                    Dim strCHKKEY As String = (Date.Parse(s和暦年度).ToString("yyyy") & "000000" & strTCD & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(strDIV).ToString("00"))
 
                     'マスタ存在チェック
                     If ワーク有(JISYFDW2(2, i), "保険者マスタ", "HCD", "TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ + " And SEL=1") = True Then

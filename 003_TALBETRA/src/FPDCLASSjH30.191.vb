@@ -44,10 +44,10 @@ Partial Public Class FPDCLASSjH30
                     s都道府県 = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     s保険者 = "00"
 
-                    ' CHKKEY is the update/insert key: 4-digit year, "000000", prefecture, column
-                    ' 2 as stored, then "00". For example, year 2018, prefecture "13" and HCD
-                    ' "001" give "20180000001300100".
-                    swCHKKEY = DateTime.Parse(w和暦).ToString("yyyy") & "000000" & s都道府県 & JISYFDW2(2, wKen) & Integer.Parse(s保険者).ToString("00")
+                    ' For example, year 2018, prefecture "13" and HCD "001" give
+                    ' "20180000001300100". The insurer code goes into the key as three digits, so
+                    ' "5" and "005" give the same key.
+                    swCHKKEY = DateTime.Parse(w和暦).ToString("yyyy") & "000000" & s都道府県 & Val(JISYFDW2(2, wKen)).ToString("000") & Integer.Parse(s保険者).ToString("00")
 
                     ' Insurers that fail this check get no summary row.
                     If ワーク有(JISYFDW2(2, wKen), "保険者マスタ", "HCD", "SEL=1") Then

@@ -146,13 +146,13 @@ Partial Public Class FPDCLASSjH30
 
                     'チェックキー
                     wチェックキー = Date.Parse(西暦年度).ToString("yyyy") &
-                                          "000000" & w保険者番号 & JISYFDW2(2, i) & Integer.Parse(w事業所番号).ToString("00")
+                                          "000000" & w保険者番号 & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(w事業所番号).ToString("00")
                     ' Rows whose HCD ワーク有 does not confirm in 保険者マスタ with SEL=1 write nothing. The
                     ' check key above is built as text from the four-digit year, six zeros, the
-                    ' prefecture number, the HCD and the two-digit 事業所番号. For example, year 2018,
-                    ' prefecture "13" and HCD "001" give "20180000001300100". Prefecture and HCD
-                    ' enter the key as stored, not padded the way the TCD and HCD columns are, so
-                    ' "1" and "01" give different keys.
+                    ' prefecture number, the HCD as three digits and the two-digit 事業所番号. For
+                    ' example, year 2018, prefecture "13" and HCD "001" give "20180000001300100".
+                    ' The prefecture enters the key as stored, not padded the way the TCD column
+                    ' is, so "1" and "01" give different keys.
                     If ワーク有(JISYFDW2(2, i), "保険者マスタ", "HCD", "SEL=1") = True Then
 
                         '連続項目の分類=02

@@ -43,7 +43,7 @@ Partial Public Class FPDCLASSjH30
                         j提供側都道府県 = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
 
                         j印刷順 = t
-                        jJ0001 = DateTime.Parse(j年度日).ToString("yyyy") & "000000" & j提供側都道府県 & JISYFDW2(2, u) & Integer.Parse(j印刷順).ToString("00")
+                        jJ0001 = DateTime.Parse(j年度日).ToString("yyyy") & "000000" & j提供側都道府県 & Val(JISYFDW2(2, u)).ToString("000") & Integer.Parse(j印刷順).ToString("00")
 
                         If ワーク有(JISYFDW2(2, u), "保険者マスタ", "HCD", "SEL=1") Then
                             j医科 = ワーク参照1("JISYFDW2", "DATA[]", "様式=Y07041F AND REC=02 AND NENDO=" & JISYFDW2(0, u) & " AND TCD=" & JISYFDW2(1, u) & " AND HCD=" & JISYFDW2(2, u), u + 1)

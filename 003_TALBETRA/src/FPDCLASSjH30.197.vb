@@ -61,11 +61,10 @@ Partial Public Class FPDCLASSjH30
                         ' number under Option Strict Off.
                         Dim wDIV As String = seq
 
-                        ' Example: year 2018, prefecture "13", HCD field "001" and division 19
-                        ' give "20180000001300119". HCD enters the key as raw text, while the HCD
-                        ' column gets Val(...).ToString("000"). An insurer written with other
-                        ' padding therefore gets a different key and a separate row.
-                        Dim wCHKKEY As String = DateTime.Parse(wNENDO).ToString("yyyy") & "000000" & wTCD & JISYFDW2(2, i) & Integer.Parse(wDIV).ToString("00")
+                        ' Example: year 2018, prefecture "13", HCD field "001" and division 19 give
+                        ' "20180000001300119". The insurer code goes into the key as three digits,
+                        ' so "5" and "005" give the same key.
+                        Dim wCHKKEY As String = DateTime.Parse(wNENDO).ToString("yyyy") & "000000" & wTCD & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(wDIV).ToString("00")
 
                         ' Rows for insurers that ワーク有 does not find in 保険者マスタ with SEL=1 are
                         ' skipped without any write.
@@ -378,8 +377,7 @@ Partial Public Class FPDCLASSjH30
                                 ' TUKI is always null for these yearly rows.
                                 sqlstr = sqlstr & ", null"
                                 sqlstr = sqlstr & "," & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
-                                ' HCD is padded to three digits, but the key above keeps the raw
-                                ' field text.
+                                ' HCD is padded to three digits, as in the key above.
                                 sqlstr = sqlstr & "," & Val(JISYFDW2(2, i)).ToString("000")
                                 sqlstr = sqlstr & "," & wDIV
                                 sqlstr = sqlstr & ",'" & wCHKKEY.Replace("'", "''") & "'"

@@ -159,12 +159,12 @@ Partial Public Class FPDCLASSjH30
                     '**** 2018/12/02 独自改修 ADD START ****
                     月 = "00"
                     ' The key is the four-digit year, six zeros, the prefecture parameter, the
-                    ' insurer text as stored in the row, and month "00". With year 2018,
+                    ' insurer code as three digits, and month "00". With year 2018,
                     ' prefecture "13" and insurer "001" it is "20180000001300100". The UPDATE
                     ' matches on this key alone, so every writer of these rows has to build it the
-                    ' same way. The insurer part is not padded here, unlike HCD. wnen is parsed
-                    ' again at this point, so it has to read back in the current culture.
-                    wCHKKEY = Date.Parse(wnen).ToString("yyyy") & "000000" & 都道府県番号 & 保険者番号 & Int32.Parse(月).ToString("00")
+                    ' same way. wnen is parsed again at this point, so it has to read back in the
+                    ' current culture.
+                    wCHKKEY = Date.Parse(wnen).ToString("yyyy") & "000000" & 都道府県番号 & Val(保険者番号).ToString("000") & Int32.Parse(月).ToString("00")
                     '**** 2018/12/02 独自改修 ADD E N D  ****
 
                     If ワーク有(JISYFDW2(2, y), "保険者マスタ", "HCD", "SEL=1") = True Then

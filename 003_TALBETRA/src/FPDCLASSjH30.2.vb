@@ -339,12 +339,10 @@ Partial Public Class FPDCLASSjH30
 
                     J集計区分 = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     Jｷｰ区分 = "00"
-                    ' The key is the year, six zeros, the prefecture code, the raw insurer field
-                    ' and "00". For example, year 2019, prefecture "13" and insurer "101" give
-                    ' "20190000001310100". The insurer part is used as read, but HCD below is Val
-                    ' formatted to three digits, so the file must hold it zero-padded for the key
-                    ' and HCD to agree.
-                    Jﾁｪｯｸｷｰ = Date.Parse(J年度).ToString("yyyy") & "000000" & J集計区分 & JISK04BW1(2, 繰り返し) & Integer.Parse(Jｷｰ区分).ToString("00")
+                    ' For example, year 2019, prefecture "13" and insurer "101" give
+                    ' "20190000001310100". The insurer code goes into the key as three digits, so
+                    ' "5" and "005" give the same key.
+                    Jﾁｪｯｸｷｰ = Date.Parse(J年度).ToString("yyyy") & "000000" & J集計区分 & Val(JISK04BW1(2, 繰り返し)).ToString("000") & Integer.Parse(Jｷｰ区分).ToString("00")
 
                     ' A row is written only when ワーク有 returns True for this insurer code in 保険者マスタ
                     ' under the given prefecture with SEL=1. Other insurers are skipped without

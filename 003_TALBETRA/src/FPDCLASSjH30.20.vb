@@ -62,12 +62,10 @@ Partial Public Class FPDCLASSjH30
                     ' prefecture with SEL=1.
                     Dim tcd As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     Dim div As String = "00"
-                    ' The update key is the four-digit year, six zeros, the prefecture number
-                    ' exactly as passed in, the insurer code from field 2, and "00". For example,
-                    ' year 2018, prefecture "13" and insurer "12345" give "2018000000131234500".
-                    ' The prefecture is not padded, so "1" and "01" give different keys and end up
-                    ' in separate rows.
-                    Dim chkkey As String = DateTime.Parse(nendo).ToString("yyyy") & "000000" & tcd & JISYFDW2(2, ix2) & Integer.Parse(div).ToString("00")
+                    ' For example, year 2018, prefecture "13" and insurer "12345" give
+                    ' "2018000000131234500". The insurer code goes into the key as three digits, so
+                    ' "5" and "005" give the same key.
+                    Dim chkkey As String = DateTime.Parse(nendo).ToString("yyyy") & "000000" & tcd & Val(JISYFDW2(2, ix2)).ToString("000") & Integer.Parse(div).ToString("00")
 
                     'マスタチェック
                     ''ﾄﾄﾞｳﾌｹﾝ,HOKENJAﾏｽﾀに登録されているか

@@ -149,13 +149,10 @@ Partial Public Class FPDCLASSjH30
                         ' wDIV2 = 1 below convert it back to a number, and the key formats it as
                         ' "01" to "18".
                         wDIV2 = i3
-                        ' CHKKEY is built from five parts in order: the four-digit year, six
-                        ' zeros, the prefecture number from the parameter, column 2 exactly as
-                        ' stored, and the category as two digits. For year 2023, prefecture "13",
-                        ' column 2 "005" and category 7 it is "20230000001300507". Column 2 enters
-                        ' the key unpadded but the HCD column gets it zero-padded, so the same
-                        ' insurer stored with different padding yields different keys.
-                        wCHKKEY = System.DateTime.Parse(wNENDOstr).ToString("yyyy") & "000000" & wTCD & JISYFDW2(2, i) & Integer.Parse(wDIV2).ToString("00")
+                        ' For year 2023, prefecture "13", column 2 "005" and category 7 it is
+                        ' "20230000001300507". The insurer code goes into the key as three digits,
+                        ' so "5" and "005" give the same key.
+                        wCHKKEY = System.DateTime.Parse(wNENDOstr).ToString("yyyy") & "000000" & wTCD & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(wDIV2).ToString("00")
 
                         ' A row whose insurer fails the ワーク有 check against 保険者マスタ with SEL=1 is
                         ' skipped on every category pass.

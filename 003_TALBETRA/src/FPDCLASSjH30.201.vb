@@ -38,7 +38,7 @@ Partial Public Class FPDCLASSjH30
 
                         Dim strTCD As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                         Dim strDIV As String = IXDIV
-                        Dim strCHKKEY As String = Date.Parse(strNENDO).ToString("yyyy") & "000000" & strTCD & JISYFDW2(2, IX1) & Integer.Parse(strDIV).ToString("00")
+                        Dim strCHKKEY As String = Date.Parse(strNENDO).ToString("yyyy") & "000000" & strTCD & Val(JISYFDW2(2, IX1)).ToString("000") & Integer.Parse(strDIV).ToString("00")
 
                         '保険者マスタを参照
                         If ワーク有(JISYFDW2(2, IX1), "保険者マスタ", "HCD", "SEL=1") Then

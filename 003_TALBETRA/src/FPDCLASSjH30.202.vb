@@ -46,9 +46,9 @@ Partial Public Class FPDCLASSjH30
                     wTcd = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ '国保連から提供される
                     wHcd = "00"
                     ' This key matches rows on UPDATE and is stored on INSERT. Example: year 2018,
-                    ' prefecture "13", HCD "123" gives "20180000001312300". HCD is taken as
-                    ' written in the work data, unpadded.
-                    wCHKKEY = DateTime.Parse(wDate).ToString("yyyy") & "000000" & wTcd & JISYFDW2(2, R) & Integer.Parse(wHcd).ToString("00")
+                    ' prefecture "13", HCD "123" gives "20180000001312300". The insurer code goes
+                    ' into the key as three digits, so "5" and "005" give the same key.
+                    wCHKKEY = DateTime.Parse(wDate).ToString("yyyy") & "000000" & wTcd & Val(JISYFDW2(2, R)).ToString("000") & Integer.Parse(wHcd).ToString("00")
 
                     ' The insurer is skipped unless ワーク有 finds its HCD in 保険者マスタ with SEL=1.
                     If ワーク有(JISYFDW2(2, R), "保険者マスタ", "HCD", "SEL=1") Then

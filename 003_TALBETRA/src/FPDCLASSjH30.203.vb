@@ -69,14 +69,12 @@ Partial Public Class FPDCLASSjH30
                     ' DIV is fixed at "00", so the key always ends in "00" and all rows from this
                     ' routine share one DIV value.
                     div = "00"
-                    ' CHKKEY is the only match key for the UPDATE below, so changing how it is
-                    ' built stops existing rows from matching and inserts duplicates instead. It
-                    ' is the four-digit year, six zeros, the prefecture code from the parameter,
-                    ' the raw insurer field and the two-digit DIV. For example, year 2018,
-                    ' prefecture "13" and insurer "005" give "20180000001300500". The insurer part
-                    ' uses field 2 exactly as read, so "5" and "005" make different keys even
-                    ' though both store HCD 005.
-                    Dim chkk As String = DateTime.Parse(sdate).ToString("yyyy") & "000000" & tcd & JISYFDW2(2, I) & Integer.Parse(div).ToString("00")
+                    ' CHKKEY is the only match key for the UPDATE below, so changing how it is built
+                    ' stops existing rows from matching and inserts duplicates instead. For example,
+                    ' year 2018, prefecture "13" and insurer "005" give "20180000001300500". The
+                    ' insurer code goes into the key as three digits, so "5" and "005" give the same
+                    ' key.
+                    Dim chkk As String = DateTime.Parse(sdate).ToString("yyyy") & "000000" & tcd & Val(JISYFDW2(2, I)).ToString("000") & Integer.Parse(div).ToString("00")
                     '画面に実行区分を使用していないが、キー情報として[00]で初期化
                     If ワーク有(JISYFDW2(2, I), "保険者マスタ", "HCD", "SEL=1") Then
                         ' The REC 02 and REC 03 rows are matched on the record's own year, TCD and
@@ -93,7 +91,7 @@ Partial Public Class FPDCLASSjH30
                         strSQL = strSQL + ",TUKI = null"
                         strSQL = strSQL + ",TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                         ' HCD is stored zero-padded to three digits, for example "5" becomes
-                        ' "005", unlike the raw value used inside CHKKEY.
+                        ' "005", as inside CHKKEY.
                         strSQL = strSQL + ",HCD = " & Val(JISYFDW2(2, I)).ToString("000")
                         strSQL = strSQL + ",DIV = 00"
                         strSQL = strSQL + ",CHKKEY = '" & chkk & "'"

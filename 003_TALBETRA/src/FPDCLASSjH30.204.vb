@@ -154,12 +154,10 @@ Partial Public Class FPDCLASSjH30
 
                         wHCD = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                         wTukiNo = III
-                        ' CHKKEY is the year, six zeros, the prefecture argument as passed, the
-                        ' row's raw HCD text and the two-digit slot. For year 2030, prefecture
-                        ' "13", HCD "005" and slot 3 it is "20300000001300503". Because the raw
-                        ' texts are used, "13" and "013" give different keys and therefore
-                        ' different rows, even though the TCD and HCD columns store the Val forms.
-                        wKey = Date.Parse(wSR).ToString("yyyy") & "000000" & wHCD & JISYFDW2(2, II) & Integer.Parse(wTukiNo).ToString("00")
+                        ' For year 2030, prefecture "13", HCD "005" and slot 3 it is
+                        ' "20300000001300503". The insurer code goes into the key as three digits,
+                        ' so "5" and "005" give the same key.
+                        wKey = Date.Parse(wSR).ToString("yyyy") & "000000" & wHCD & Val(JISYFDW2(2, II)).ToString("000") & Integer.Parse(wTukiNo).ToString("00")
 
                         ' A row is written only when ワーク有 returns True for its HCD. Other rows are
                         ' passed over without any error.

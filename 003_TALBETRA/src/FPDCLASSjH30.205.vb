@@ -38,7 +38,7 @@ Partial Public Class FPDCLASSjH30
                         ﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                         insCnt = cnt
                         autoCHKKEY = DateTime.Parse(tuki).ToString("yyyy") & "000000" &
-                                        ﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & JISYFDW2(2, i) & Integer.Parse(insCnt).ToString("00")
+                                        ﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(insCnt).ToString("00")
 
 
                         If ワーク有(JISYFDW2(2, i), "保険者マスタ", "HCD", "SEL=1") Then

@@ -60,7 +60,7 @@ Partial Public Class FPDCLASSjH30
                         ' skipped in every category.
                         Dim wDIV As String = CStr(Div)
                         '土交労働大臣承認番号
-                        Dim wCHKKEY As String = Date.Parse(wDATE).ToString("yyyy") & "000000" & wTCD & JISYFDW2(2, I) & Integer.Parse(wDIV).ToString("00")
+                        Dim wCHKKEY As String = Date.Parse(wDATE).ToString("yyyy") & "000000" & wTCD & Val(JISYFDW2(2, I)).ToString("000") & Integer.Parse(wDIV).ToString("00")
 
                         '保険者マスタ
                         If ワーク有(JISYFDW2(2, I), "保険者マスタ", "HCD", "SEL=1") Then

@@ -43,12 +43,11 @@ Partial Public Class FPDCLASSjH30
                     And TmpSENNENDO <= g終了年度 Then
                     TmpC = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     TmpDIV = "00"
-                    ' The key is the 4-digit year, six zeros, the prefecture code as passed, the
-                    ' insurer code as stored, and "00". For example, 2018, "13" and "001" give
-                    ' "20180000001300100". The UPDATE match and the INSERT both use it, so its
-                    ' format must not change.
+                    ' For example, 2018, "13" and "001" give "20180000001300100". The UPDATE match
+                    ' and the INSERT both use it, so its format must not change. The insurer code
+                    ' goes into the key as three digits, so "5" and "005" give the same key.
                     TmpCHKKEY = Date.Parse(TmpSENNENDO).ToString("yyyy") & "000000" &
-                                TmpC & JISYFDW2(2, i) & Integer.Parse(TmpDIV).ToString("00")
+                                TmpC & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(TmpDIV).ToString("00")
 
                     ' Insurers not marked SEL=1 in the insurer master are skipped.
                     If ワーク有(JISYFDW2(2, i), "保険者マスタ", "HCD", "SEL=1") Then

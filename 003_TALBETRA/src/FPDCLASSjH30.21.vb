@@ -59,9 +59,9 @@ Partial Public Class FPDCLASSjH30
                     Dim w作成年 As String = Date.Parse(w年度).ToString("yyyy")
                     ' The key is year, six zeros, prefecture text, insurer text and two-digit
                     ' division. For example, 2018, "13" and "005" give "20180000001300501". The
-                    ' prefecture and insurer go in exactly as given, unlike the TCD and HCD
-                    ' columns, so "5" and "005" give different keys.
-                    Dim wCHKKEY As String = w作成年 & "000000" & w都道府県 & JISYFDW2(2, i) & Integer.Parse(w区分).ToString("00")
+                    ' insurer code goes into the key as three digits, so "5" and "005" give the same
+                    ' key.
+                    Dim wCHKKEY As String = w作成年 & "000000" & w都道府県 & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(w区分).ToString("00")
 
                     ' Only insurers that pass this check for the requested prefecture with SEL=1
                     ' are written. Others are skipped without notice.

@@ -140,11 +140,11 @@ Partial Public Class FPDCLASSjH30
 
                         Dim CDBK11 As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                         Dim CDBK13 As String = Y
-                        ' This is the row key for the update-then-insert below, so there is one
-                        ' row per year, prefecture, insurer and slot. For example, 2018 with
-                        ' prefecture "13", insurer "101" and slot 3 gives "20180000001310103". The
-                        ' parts are the raw strings, unlike TCD and HCD below.
-                        Dim chkkey As String = DateTime.Parse(tou年月).ToString("yyyy") & "000000" & CDBK11 & JISYFDW2(2, N) & Integer.Parse(CDBK13).ToString("00")
+                        ' This is the row key for the update-then-insert below, so there is one row
+                        ' per year, prefecture, insurer and slot. For example, 2018 with prefecture
+                        ' "13", insurer "101" and slot 3 gives "20180000001310103". The insurer code
+                        ' goes into the key as three digits, so "5" and "005" give the same key.
+                        Dim chkkey As String = DateTime.Parse(tou年月).ToString("yyyy") & "000000" & CDBK11 & Val(JISYFDW2(2, N)).ToString("000") & Integer.Parse(CDBK13).ToString("00")
 
                         ' A row is written only when ワーク有 passes for this insurer code against
                         ' 保険者マスタ with SEL=1.

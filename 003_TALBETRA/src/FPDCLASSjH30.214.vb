@@ -54,11 +54,10 @@ Partial Public Class FPDCLASSjH30
                     If JISYFDW2(7, J) = "Y0801F" And JISYFDW2(3, J) = "03" And wTargetNendo >= g開始年度 And wTargetNendo <= g終了年度 Then
                         WHOKEN = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                         WKKEY = i
-                        ' The key is the four-digit year, six zeros, the prefecture code and the
-                        ' HCD as passed, then the slot as two digits. For example, 2015, "13",
-                        ' "001" and slot 16 give "20150000001300116". The codes are not padded
-                        ' here, so the key text depends on the caller's format.
-                        CtlData1 = DateTime.Parse(wTargetNendo).ToString("yyyy") & "000000" & WHOKEN & JISYFDW2(2, J) & Integer.Parse(WKKEY).ToString("00")
+                        ' For example, 2015, "13", "001" and slot 16 give "20150000001300116". The
+                        ' insurer code goes into the key as three digits, so "5" and "005" give the
+                        ' same key.
+                        CtlData1 = DateTime.Parse(wTargetNendo).ToString("yyyy") & "000000" & WHOKEN & Val(JISYFDW2(2, J)).ToString("000") & Integer.Parse(WKKEY).ToString("00")
 
                         ' Records whose HCD fails ワーク有 against 保険者マスタ with SEL=1 are skipped, and
                         ' no row is written for that slot.
@@ -100,8 +99,9 @@ Partial Public Class FPDCLASSjH30
                             JISH09 = JISH09 & "   SET "
                             JISH09 = JISH09 & "NENDO = '" & wTargetNendo & "'" '集計年度
                             JISH09 = JISH09 & ",TUKI = null" '集計月
-                            ' TCD and HCD are written as numbers padded to two and three digits,
-                            ' unlike their raw form inside CHKKEY.
+                            ' TCD and HCD are written as numbers padded to two and three digits;
+                            ' inside CHKKEY the prefecture keeps its raw form and HCD has three
+                            ' digits.
                             JISH09 = JISH09 & ",TCD = " & Val(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ).ToString("00") '都道府県コード
                             JISH09 = JISH09 & ",HCD = " & Val(JISYFDW2(2, J)).ToString("000") '保険者コード
                             JISH09 = JISH09 & ",DIV = " & i '連番

@@ -84,14 +84,11 @@ Partial Public Class FPDCLASSjH30
                         w都道府県 = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
 
                         w_DIV = DIV
-                        ' The key is the four-digit year, six zeros, the prefecture number as
-                        ' passed, the insurer code as read from row 2, and the division as two
-                        ' digits. For year 2018, prefecture "13", insurer "123" and division 46 it
-                        ' is "20180000001312346". The insurer part is not padded here, unlike the
-                        ' HCD column, so "12" and "012" give two different keys for the same HCD
-                        ' value. Reading the year back through DateTime.Parse relies on the date
-                        ' text round-tripping in the current culture.
-                        w主キー = System.DateTime.Parse(N様式年度).ToString("yyyy") & "000000" & w都道府県 & JISYFDW2(2, INDEX1) & Integer.Parse(w_DIV).ToString("00")
+                        ' For year 2018, prefecture "13", insurer "123" and division 46 it is
+                        ' "20180000001312346". Reading the year back through DateTime.Parse relies
+                        ' on the date text round-tripping in the current culture. The insurer code
+                        ' goes into the key as three digits, so "5" and "005" give the same key.
+                        w主キー = System.DateTime.Parse(N様式年度).ToString("yyyy") & "000000" & w都道府県 & Val(JISYFDW2(2, INDEX1)).ToString("000") & Integer.Parse(w_DIV).ToString("00")
 
                         '保険者マスタから得るデータ
                         If ワーク有(JISYFDW2(2, INDEX1), "保険者マスタ", "HCD", "SEL=1") Then

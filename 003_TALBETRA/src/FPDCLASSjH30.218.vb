@@ -65,12 +65,10 @@ Partial Public Class FPDCLASSjH30
                     ' the INSERT, so every record from this method carries DIV 00 in its key and
                     ' in its column.
                     DIV = "00"
-                    ' The key is the year, six zeros, the prefecture number as passed, column 2 as
-                    ' raw text and DIV as two digits. For example, year 2025, TCD "13" and column
-                    ' 2 "123" give "2025000000" & "13" & "123" & "00" = "20250000001312300".
-                    ' Column 2 enters the key unpadded while HCD is padded to three digits below,
-                    ' so "5" and "005" give different keys for the same HCD value.
-                    CHKKEY = DateTime.Parse(NENDO).ToString("yyyy") & "000000" & TCD & JISYFDW2(2, I) & Int32.Parse(DIV).ToString("00")
+                    ' For example, year 2025, TCD "13" and column 2 "123" give "2025000000" & "13" &
+                    ' "123" & "00" = "20250000001312300". The insurer code goes into the key as
+                    ' three digits, so "5" and "005" give the same key.
+                    CHKKEY = DateTime.Parse(NENDO).ToString("yyyy") & "000000" & TCD & Val(JISYFDW2(2, I)).ToString("000") & Int32.Parse(DIV).ToString("00")
 
                     ' A row whose column 2 fails ワーク有 with these arguments is skipped with no
                     ' write and no error.

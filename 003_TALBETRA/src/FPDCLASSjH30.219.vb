@@ -132,12 +132,10 @@ Partial Public Class FPDCLASSjH30
 
                         Dim WHCD As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                         Dim WDIV As String = CStr(ix)
-                        ' The key is the four-digit year, six zeros, the prefecture number as
-                        ' passed in, HCD as it stands in the work table, and the two-digit
-                        ' division. Year 2018, prefecture "13", HCD "001" and division 3 give
-                        ' "20180000001300103". TCD and HCD are written through Val, so "13" and
-                        ' "013" give the same TCD but different keys.
-                        Dim WCHKKEY As String = DateTime.Parse(iWNENDO).ToString("yyyy") & "000000" & WHCD & JISYFDW2(2, ix2) & Integer.Parse(WDIV).ToString("00")
+                        ' Year 2018, prefecture "13", HCD "001" and division 3 give
+                        ' "20180000001300103". The insurer code goes into the key as three digits,
+                        ' so "5" and "005" give the same key.
+                        Dim WCHKKEY As String = DateTime.Parse(iWNENDO).ToString("yyyy") & "000000" & WHCD & Val(JISYFDW2(2, ix2)).ToString("000") & Integer.Parse(WDIV).ToString("00")
 
                         ' Only insurers that ワーク有 finds in 保険者マスタ with SEL=1 are written. Any
                         ' other insurer is skipped for every division.

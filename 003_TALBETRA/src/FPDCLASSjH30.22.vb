@@ -32,10 +32,9 @@ Partial Public Class FPDCLASSjH30
 
                     s都道府県 = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     s保険番号 = "00"
-                    ' The match key is the four-digit year, six zeros, the prefecture, the raw
-                    ' insurer cell and "00". For year 2018, prefecture "13" and insurer "5", it is
-                    ' "201800000013500". Unlike HCD, the insurer part here is not padded.
-                    sCLKEY = DateTime.Parse(wNEN).ToString("yyyy") & "000000" & s都道府県 & JISYFDW2(2, i) & Integer.Parse(s保険番号).ToString("00")
+                    ' The insurer code goes into the key as three digits, so "5" and "005" give the
+                    ' same key.
+                    sCLKEY = DateTime.Parse(wNEN).ToString("yyyy") & "000000" & s都道府県 & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(s保険番号).ToString("00")
 
                     ' A row is written only when ワーク有 returns True for this insurer code under the
                     ' filter TCD for this prefecture And SEL=1.

@@ -37,7 +37,7 @@ Partial Public Class FPDCLASSjH30
                     If JISYFDW2(7, JJ) = "Y08021F" And JISYFDW2(3, JJ) = "07" And (Gnendo >= g開始年度 And Gnendo <= g終了年度) Then
                         Dim TCD As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                         Dim bunrui As String = 中
-                        Dim CHKKEY As String = DateTime.Parse(Gnendo).ToString("yyyy") & "000000" & TCD & JISYFDW2(2, JJ) & Int32.Parse(bunrui).ToString("00")
+                        Dim CHKKEY As String = DateTime.Parse(Gnendo).ToString("yyyy") & "000000" & TCD & Val(JISYFDW2(2, JJ)).ToString("000") & Int32.Parse(bunrui).ToString("00")
                         Dim zenjitu() As String
 
                         If ワーク有(JISYFDW2(2, JJ), "保険者マスタ", "HCD", "SEL=1") = True Then

@@ -55,7 +55,7 @@ Partial Public Class FPDCLASSjH30
                     If JISYFDW2(7, ir) = "Y08021FZ" And JISYFDW2(3, ir) = "01" And str年度 >= g開始年度 And str年度 <= g終了年度 Then
                         Dim strTCD As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                         Dim strDIV As String = ii
-                        Dim strCHKKEY As String = Date.Parse(str年度).ToString("yyyy") & "000000" & strTCD & JISYFDW2(2, ir) & Integer.Parse(strDIV).ToString("00")
+                        Dim strCHKKEY As String = Date.Parse(str年度).ToString("yyyy") & "000000" & strTCD & Val(JISYFDW2(2, ir)).ToString("000") & Integer.Parse(strDIV).ToString("00")
                         If ワーク有(JISYFDW2(2, ir), "保険者マスタ", "HCD", "SEL=1") Then
                             Dim wkJISYFDW2F2() As String = ワーク参照1("JISYFDW2", "DATA[]", "様式=" & "Y08021FZ" & " AND REC=" & "02" & " AND NENDO=" & JISYFDW2(0, ir) &
                                                                              " AND TCD=" & JISYFDW2(1, ir) & " AND HCD=" & JISYFDW2(2, ir), ir + 1)

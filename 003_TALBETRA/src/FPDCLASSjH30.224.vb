@@ -50,13 +50,12 @@ Partial Public Class FPDCLASSjH30
                         ' prefecture throws here and ends the run.
                         Dim w都道府県番号値 As Integer = Integer.Parse(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ)
                         Dim wkDiv As String = CStr(wiDiv)
-                        ' CHKKEY is the only match key for the update below. It is the year, six
-                        ' zeros, the prefecture number exactly as passed, the insurer code as it
-                        ' appears in column 2, and the two-digit row number. For example, 2029 +
-                        ' "13" + "001" + row 16 gives "20290000001300116". Changing any part of
-                        ' this format makes later runs insert new rows instead of updating the old
-                        ' ones.
-                        Dim wChkKey As String = Date.Parse(年度).ToString("yyyy") & "000000" & w都道府県番号 & JISYFDW2(2, i) & Integer.Parse(wkDiv).ToString("00")
+                        ' CHKKEY is the only match key for the update below. For example, 2029 +
+                        ' "13" + "001" + row 16 gives "20290000001300116". Changing any part of this
+                        ' format makes later runs insert new rows instead of updating the old ones.
+                        ' The insurer code goes into the key as three digits, so "5" and "005" give
+                        ' the same key.
+                        Dim wChkKey As String = Date.Parse(年度).ToString("yyyy") & "000000" & w都道府県番号 & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(wkDiv).ToString("00")
 
                         ' Rows are written only when ワーク有 returns True for this insurer code.
                         If ワーク有(JISYFDW2(2, i), "保険者マスタ", "HCD", "SEL=1") Then
@@ -89,9 +88,8 @@ Partial Public Class FPDCLASSjH30
                             wheresql += "NENDO = '" & 年度 & "'"                                                                                              'ﾃﾞｰﾀ年度
                             wheresql += ",TUKI = null"                                                                                                        '月
                             wheresql += ",TCD = " & w都道府県番号値                                                                                           '都道府県
-                            ' HCD is padded to three digits, for example "1" becomes "001". CHKKEY
-                            ' uses the column 2 text unpadded, so for short codes the two values
-                            ' differ.
+                            ' HCD is padded to three digits, for example "1" becomes "001", as in
+                            ' CHKKEY.
                             wheresql += ",HCD = " & Val(JISYFDW2(2, i)).ToString("000")                                                                       '保険者
                             wheresql += ",DIV = " & wiDiv                                                                                                     '種類
                             ' DIVY7 maps rows 16 to 21 to wiDiv + 9, so 16 becomes 25. It maps

@@ -27,7 +27,7 @@ Partial Public Class FPDCLASSjH30
 
                         Dim str都道府県 As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                         Dim strDIV As String = CStr(KAI)
-                        Dim strCHKKEY As String = DateTime.Parse(str年度).ToString("yyyy") & "000000" & str都道府県 & JISYFDW2(2, I) & Integer.Parse(strDIV).ToString("00")
+                        Dim strCHKKEY As String = DateTime.Parse(str年度).ToString("yyyy") & "000000" & str都道府県 & Val(JISYFDW2(2, I)).ToString("000") & Integer.Parse(strDIV).ToString("00")
 
                         If ワーク有(JISYFDW2(2, I), "保険者マスタ", "HCD", "SEL=1") = True Then
 

@@ -38,11 +38,11 @@ Partial Public Class FPDCLASSjH30
                     Dim xChk As String
                     xTcd = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     xHcd = "00"
-                    ' CHKKEY is built from the four-digit year, "000000", the prefecture code
-                    ' exactly as passed, the raw HCD and "00". For example, 2023, "13" and "123"
-                    ' give "20230000001312300". The TCD column stores the code's numeric value
-                    ' instead, so leading zeros affect only the key.
-                    xChk = DateTime.Parse(work_nen).ToString("yyyy") & "000000" & xTcd & JISYFDW2(2, i) & Integer.Parse(xHcd).ToString("00")
+                    ' For example, 2023, "13" and "123" give "20230000001312300". The TCD column
+                    ' stores the code's numeric value instead, so leading zeros affect only the key.
+                    ' The insurer code goes into the key as three digits, so "5" and "005" give the
+                    ' same key.
+                    xChk = DateTime.Parse(work_nen).ToString("yyyy") & "000000" & xTcd & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(xHcd).ToString("00")
                     ' Quotes are doubled because the key is embedded in SQL string literals.
                     Dim xChkLit As String = xChk.Replace("'", "''")
                     Dim xTcdNum As String = Val(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ).ToString()

@@ -78,13 +78,11 @@ Partial Public Class FPDCLASSjH30
                     ' written below.
                     Dim CHKKEY2 As String = "00"
                     ' Date.Parse reads Nendo back in the same culture, so the year here is the one
-                    ' computed above. The key is the four-digit year, six zeros, the prefecture
-                    ' number as passed, the insurer code exactly as read from field 2, then "00".
-                    ' For example, 2014, "01" and "123" give "20140000000112300". Field 2 is not
-                    ' zero-padded here, unlike the HCD column, so "12" and "012" give different
-                    ' keys. Two in-range records with the same key write the same row, and the
-                    ' later one wins.
-                    Dim itemCHKKEY As String = Date.Parse(Nendo).ToString("yyyy") & "000000" & CHKKEY1 & JISYFDW2(2, c1) & Int32.Parse(CHKKEY2).ToString("00")
+                    ' computed above. For example, 2014, "01" and "123" give "20140000000112300".
+                    ' Two in-range records with the same key write the same row, and the later one
+                    ' wins. The insurer code goes into the key as three digits, so "5" and "005"
+                    ' give the same key.
+                    Dim itemCHKKEY As String = Date.Parse(Nendo).ToString("yyyy") & "000000" & CHKKEY1 & Val(JISYFDW2(2, c1)).ToString("000") & Int32.Parse(CHKKEY2).ToString("00")
 
                     '対象の保険者であれば
                     If ワーク有(JISYFDW2(2, c1), "保険者マスタ", "HCD", "SEL=1") Then

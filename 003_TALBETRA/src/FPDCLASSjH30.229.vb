@@ -131,7 +131,7 @@ Partial Public Class FPDCLASSjH30
                     If JISYFDW2(007, j) = "Y08022F" And JISYFDW2(003, j) = "01" And dt年度 >= g開始年度 And dt年度 <= g終了年度 Then
                         i保険者コード = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                         i月 = i
-                        iチェックキー = Date.Parse(dt年度).ToString("yyyy") & "000000" & i保険者コード & JISYFDW2(002, j) & Integer.Parse(i月).ToString("00")
+                        iチェックキー = Date.Parse(dt年度).ToString("yyyy") & "000000" & i保険者コード & Val(JISYFDW2(002, j)).ToString("000") & Integer.Parse(i月).ToString("00")
                         If ワーク有(JISYFDW2(002, j), "保険者マスタ", "HCD", "SEL=1") Then
                             '更新
                             i定義 = If(Val(i月) = 1, Record(00),

@@ -49,10 +49,10 @@ Partial Public Class FPDCLASSjH30
 
                             '保険者番号
                             Dim w年月 As String
-                            ' Key layout is year, "000000", prefecture, column 2 as given, and the
-                            ' category as two digits. For example, 2018, "13", "001" and 19 give
-                            ' "20180000001300119". Column 2 is not padded here, unlike HCD.
-                            w年月 = System.DateTime.Parse(g年度).ToString("yyyy") & "000000" & w都道府県番号 & JISYFDW2(2, WW行) & Integer.Parse(w境界層番号).ToString("00")
+                            ' For example, 2018, "13", "001" and 19 give "20180000001300119". The
+                            ' insurer code goes into the key as three digits, so "5" and "005" give
+                            ' the same key.
+                            w年月 = System.DateTime.Parse(g年度).ToString("yyyy") & "000000" & w都道府県番号 & Val(JISYFDW2(2, WW行)).ToString("000") & Integer.Parse(w境界層番号).ToString("00")
 
                             If ワーク有(JISYFDW2(2, WW行), "保険者マスタ", "HCD", "SEL=1") Then
 

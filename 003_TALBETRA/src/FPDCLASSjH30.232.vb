@@ -56,7 +56,7 @@ Partial Public Class FPDCLASSjH30
                         wHCD = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                         w対象年月 = ct2   'カラム番号を"HCD"としてワークデータで保管する
 
-                        wCHKKEY = Date.Parse(wNeng).ToString("yyyy") & "000000" & wHCD & JISYFDW2(2, ct) & Integer.Parse(w対象年月).ToString("00")
+                        wCHKKEY = Date.Parse(wNeng).ToString("yyyy") & "000000" & wHCD & Val(JISYFDW2(2, ct)).ToString("000") & Integer.Parse(w対象年月).ToString("00")
 
                         If ワーク有(JISYFDW2(2, ct), "保険者マスタ", "HCD", "SEL=1") Then
                             '配列格納

@@ -63,12 +63,9 @@ Partial Public Class FPDCLASSjH30
                 If JISYFDW2(7, i) = "Y08031" And JISYFDW2(3, i) = "01" And WNendo >= g開始年度 And WNendo <= g終了年度 Then
                     Dim WTdfk As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     Dim WHkjo As String = "00"
-                    ' The key is the four-digit year, six zeros, the prefecture parameter as
-                    ' passed, field 2 exactly as read, and "00". For example, 2016, "13" and
-                    ' "101" give "20160000001310100". Field 2 is not padded here, unlike the
-                    ' HCD column, so "1" and "001" produce different keys and would not match
-                    ' each other's row.
-                    Dim wChk As String = System.DateTime.Parse(WNendo).ToString("yyyy") & "000000" & WTdfk & JISYFDW2(2, i) & Integer.Parse(WHkjo).ToString("00")
+                    ' For example, 2016, "13" and "101" give "20160000001310100". The insurer code
+                    ' goes into the key as three digits, so "5" and "005" give the same key.
+                    Dim wChk As String = System.DateTime.Parse(WNendo).ToString("yyyy") & "000000" & WTdfk & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(WHkjo).ToString("00")
                     ' Single quotes are doubled so that the key can sit inside the quoted SQL
                     ' literal. The same escaped text is used in SET, WHERE and the INSERT.
                     Dim wChkLit As String = wChk.Replace("'", "''")

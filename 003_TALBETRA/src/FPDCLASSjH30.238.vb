@@ -120,7 +120,7 @@ Partial Public Class FPDCLASSjH30
                         s年度 <= g終了年度 Then
 
                         Dim JFKEY1 As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
-                        Dim JFKEY2對象 As String = System.DateTime.Parse(s年度).ToString("yyyy") & "000000" & JFKEY1 & JISYFDW2(2, i) & Integer.Parse(別紙番号.ToString).ToString("00")
+                        Dim JFKEY2對象 As String = System.DateTime.Parse(s年度).ToString("yyyy") & "000000" & JFKEY1 & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(別紙番号.ToString).ToString("00")
 
                         If ワーク有(JISYFDW2(2, i), "保険者マスタ", "HCD", "SEL=1") = True Then
                             別紙番号ＣＤ = If(別紙番号 = 1, J0011_20(0), If(別紙番号 = 2, J0011_20(10), If(別紙番号 = 3, J0011_20(20), If(別紙番号 = 4, J0011_20(30), If(別紙番号 = 5, J0011_20(40), If(別紙番号 = 6, J0011_20(50), If(別紙番号 = 7, J0011_20(60), " ")))))))

@@ -35,7 +35,7 @@ Partial Public Class FPDCLASSjH30
                     If JISYFDW2(7, L) = "Y08031F" And JISYFDW2(3, L) = "05" And wNENDO >= g開始年度 And wNENDO <= g終了年度 Then
                         NewHcode = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                         Key = CStr(wC_FLAG)
-                        PratD12 = DateTime.Parse(wNENDO).ToString("yyyy") & "000000" & NewHcode & JISYFDW2(2, L) & Integer.Parse(Key).ToString("00")
+                        PratD12 = DateTime.Parse(wNENDO).ToString("yyyy") & "000000" & NewHcode & Val(JISYFDW2(2, L)).ToString("000") & Integer.Parse(Key).ToString("00")
                         If ワーク有(JISYFDW2(2, L), "保険者マスタ", "HCD", "SEL=1") Then
                             J0010info = {JISYFDW2(8, L), JISYFDW2(9, L), JISYFDW2(10, L), JISYFDW2(11, L), JISYFDW2(12, L), JISYFDW2(13, L), JISYFDW2(14, L), JISYFDW2(15, L), JISYFDW2(16, L), JISYFDW2(17, L),
                                 JISYFDW2(18, L), JISYFDW2(19, L), JISYFDW2(20, L), JISYFDW2(21, L), JISYFDW2(22, L), JISYFDW2(23, L), JISYFDW2(24, L), JISYFDW2(25, L), JISYFDW2(26, L), JISYFDW2(27, L),

@@ -43,10 +43,9 @@ Partial Public Class FPDCLASSjH30
 
                         Dim wTCD As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                         Dim wDIV As String = CStr(BI01)
-                        ' Example: year 2018, prefecture "13", insurer "5" and DIV 28 give
-                        ' "2018000000" & "13" & "5" & "28". The prefecture and insurer parts are
-                        ' used as given, without padding.
-                        Dim wCHKKEY As String = DateTime.Parse(w年度).ToString("yyyy") & "000000" & wTCD & JISYFDW2(2, i) & Integer.Parse(wDIV).ToString("00")
+                        ' The insurer code goes into the key as three digits, so "5" and "005" give
+                        ' the same key.
+                        Dim wCHKKEY As String = DateTime.Parse(w年度).ToString("yyyy") & "000000" & wTCD & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(wDIV).ToString("00")
 
                         ' A row is written only when ワーク有 returns True for this insurer code.
                         If ワーク有(JISYFDW2(2, i), "保険者マスタ", "HCD", "SEL=1") Then

@@ -39,10 +39,9 @@ Partial Public Class FPDCLASSjH30
                 If JISYFDW2(7, i) = "Y08031F" And JISYFDW2(3, i) = "01" And NENDOD >= g開始年度 And NENDOD <= g終了年度 Then
                     Dim TCD As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     Dim DIV As String = "00"
-                    ' The key is year + "000000" + TCD + the raw HCD text + "00". For example,
-                    ' 2019, "13" and "5" give "201900000013500". The HCD column itself is stored
-                    ' as "000", so the key keeps the unpadded text.
-                    Dim CHKKEY As String = DateTime.Parse(NENDOD).ToString("yyyy") & "000000" & TCD & JISYFDW2(2, i) & Integer.Parse(DIV).ToString("00")
+                    ' The insurer code goes into the key as three digits, so "5" and "005" give the
+                    ' same key.
+                    Dim CHKKEY As String = DateTime.Parse(NENDOD).ToString("yyyy") & "000000" & TCD & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(DIV).ToString("00")
                     ' Rows are written only when ワーク有 returns True for this HCD against 保険者マスタ
                     ' with SEL=1.
                     If ワーク有(JISYFDW2(2, i), "保険者マスタ", "HCD", "SEL=1") Then

@@ -108,7 +108,7 @@ Partial Public Class FPDCLASSjH30
                     '総括表１
                     Dim ﾄﾄﾞｳﾌｹﾝ As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     Dim 市町村 As String = "00"
-                    Dim CHKKEY As String = Date.Parse(w作成年月日).ToString("yyyy") & "000000" & ﾄﾄﾞｳﾌｹﾝ & JISYFDW2(2, i) & Integer.Parse(市町村).ToString("00")
+                    Dim CHKKEY As String = Date.Parse(w作成年月日).ToString("yyyy") & "000000" & ﾄﾄﾞｳﾌｹﾝ & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(市町村).ToString("00")
                     If ワーク有(JISYFDW2(2, i), "保険者マスタ", "HCD", "SEL=1") = True Then
                         Dim DATA02 As String() = ワーク参照1("JISYFDW2", "DATA[]", "様式=Y08032 AND REC=02 AND NENDO=" & JISYFDW2(0, i) & " AND TCD=" & JISYFDW2(1, i) & " AND HCD=" & JISYFDW2(2, i), i + 1)
                         Dim DATA03 As String() = ワーク参照1("JISYFDW2", "DATA[]", "様式=Y08032 AND REC=03 AND NENDO=" & JISYFDW2(0, i) & " AND TCD=" & JISYFDW2(1, i) & " AND HCD=" & JISYFDW2(2, i), i + 1)

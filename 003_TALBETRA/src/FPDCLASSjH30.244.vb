@@ -35,11 +35,11 @@ Partial Public Class FPDCLASSjH30
                     If JISYFDW2(7, j) = "Y08032F" And JISYFDW2(3, j) = "01" And bufJISY08032F11Nendo >= g開始年度 And bufJISY08032F11Nendo <= g終了年度 Then
                         Dim bufTCD As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                         Dim bufDIV As String = i
-                        ' The match key is the year, six zeros, the prefecture code and HCD as
-                        ' given, then the two-digit division. E.g. 2018, "13", "001" and division
-                        ' 3 give "20180000001300103". Changing this layout stops updates from
-                        ' finding existing rows.
-                        Dim bufCheckKey As String = System.DateTime.Parse(bufJISY08032F11Nendo).ToString("yyyy") & "000000" & bufTCD & JISYFDW2(2, j) & Integer.Parse(bufDIV).ToString("00")
+                        ' The match key is the year, six zeros, the prefecture code as given, HCD
+                        ' as three digits, then the two-digit division. E.g. 2018, "13", "001"
+                        ' and division 3 give "20180000001300103". Changing this layout stops
+                        ' updates from finding existing rows.
+                        Dim bufCheckKey As String = System.DateTime.Parse(bufJISY08032F11Nendo).ToString("yyyy") & "000000" & bufTCD & Val(JISYFDW2(2, j)).ToString("000") & Integer.Parse(bufDIV).ToString("00")
                         ' Rows are written only when ワーク有 returns True for this HCD in 保険者マスタ with
                         ' SEL=1.
                         Dim bufhncHantei As Boolean = ワーク有(JISYFDW2(2, j), "保険者マスタ", "HCD", "SEL=1")

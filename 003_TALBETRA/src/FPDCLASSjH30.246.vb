@@ -39,11 +39,10 @@ Partial Public Class FPDCLASSjH30
                                                      w年度 >= g開始年度 And w年度 <= g終了年度 Then
                         w都道府県番号 = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                         w事業区分 = CStr(div)
-                        ' Upsert key: year, six zeros, the prefecture number, the raw insurer
-                        ' code, then the category as two digits. For example, 2018, "13", "123"
-                        ' and 19 give "20180000001312319". The insurer code goes in as it stands,
-                        ' so "12" and "012" make different keys.
-                        w区分CHKKEY = DateTime.Parse(w年度).ToString("yyyy") & "000000" & w都道府県番号 & JISYFDW2(2, i) & Integer.Parse(w事業区分).ToString("00")
+                        ' For example, 2018, "13", "123" and 19 give "20180000001312319". The
+                        ' insurer code goes into the key as three digits, so "5" and "005" give the
+                        ' same key.
+                        w区分CHKKEY = DateTime.Parse(w年度).ToString("yyyy") & "000000" & w都道府県番号 & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(w事業区分).ToString("00")
                         If ワーク有(JISYFDW2(2, i), "保険者マスタ", "HCD", "SEL=1") Then
                             ' Fields 8 to 87 become indices 0 to 79. Each category uses a block of
                             ' nine that starts at (category - 19) * 9, so category 19 reads 0 to 8

@@ -26,7 +26,7 @@ Partial Public Class FPDCLASSjH30
                         Dim WK保険者番号 As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                         Dim WK表番号 As String = DIV
                         Dim WKCHKKEY As String
-                        WKCHKKEY = DateTime.Parse(wsk年度).ToString("yyyy") & "000000" & WK保険者番号 & JISYFDW2(2, I) & Integer.Parse(WK表番号).ToString("00")
+                        WKCHKKEY = DateTime.Parse(wsk年度).ToString("yyyy") & "000000" & WK保険者番号 & Val(JISYFDW2(2, I)).ToString("000") & Integer.Parse(WK表番号).ToString("00")
 
                         If ワーク有(JISYFDW2(2, I), "保険者マスタ", "HCD", "SEL=1") Then
                             Dim J(79) As String

@@ -33,9 +33,9 @@ Partial Public Class FPDCLASSjH30
                     gTCD = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     gHCD = "00"
                     ' Example: year 2029, prefecture "13" and insurer "101" give
-                    ' "20290000001310100". The prefecture and insurer texts are used unpadded
-                    ' here, unlike the TCD and HCD columns.
-                    CKEY1 = System.DateTime.Parse(NENDO).ToString("yyyy") & "000000" & gTCD & JISYFDW2(2, i) & Integer.Parse(gHCD).ToString("00")
+                    ' "20290000001310100". The insurer code goes into the key as three digits, so
+                    ' "5" and "005" give the same key.
+                    CKEY1 = System.DateTime.Parse(NENDO).ToString("yyyy") & "000000" & gTCD & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(gHCD).ToString("00")
                     Dim ARRY1() As String = Nothing
                     Dim ARRY2() As String = Nothing
                     Dim ARRY3() As String = Nothing

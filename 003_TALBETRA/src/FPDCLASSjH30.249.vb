@@ -48,12 +48,10 @@ Partial Public Class FPDCLASSjH30
                     Dim TCD As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     Dim DIV As String = "00"
 
-                    ' The key is the four-digit year, six zeros, the prefecture number as passed
-                    ' in, the insurer code as it stands in column 2, and DIV as two digits. For
-                    ' year 2018, prefecture "13" and insurer "001" the key is "20180000001300100".
-                    ' It uses the raw text, not the Val forms written to TCD and HCD, so "13" and
-                    ' "013" give different keys and land on different rows.
-                    Dim CHKKEY As String = DateTime.Parse(NENDO).ToString("yyyy") & "000000" & TCD & JISYFDW2(2, X) & Integer.Parse(DIV).ToString("00")
+                    ' For year 2018, prefecture "13" and insurer "001" the key is
+                    ' "20180000001300100". The insurer code goes into the key as three digits, so
+                    ' "5" and "005" give the same key.
+                    Dim CHKKEY As String = DateTime.Parse(NENDO).ToString("yyyy") & "000000" & TCD & Val(JISYFDW2(2, X)).ToString("000") & Integer.Parse(DIV).ToString("00")
                     ' A row whose insurer code fails this check against 保険者マスタ is skipped and
                     ' nothing is written for it.
                     If ワーク有(JISYFDW2(2, X), "保険者マスタ", "HCD", "SEL=1") Then
@@ -79,8 +77,8 @@ Partial Public Class FPDCLASSjH30
                         ' Val drops leading zeros, so "01" is written as 1, while the key keeps
                         ' "01".
                         SQL &= ",TCD = " & Val(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ)                      '都道府県番号
-                        ' The insurer code is padded to three digits, so "7" becomes "007", while
-                        ' the key uses column 2 exactly as it stands.
+                        ' The insurer code is padded to three digits, so "7" becomes "007", as in
+                        ' the key.
                         SQL &= ",HCD = " & Val(JISYFDW2(2, X)).ToString("000")        '保険者番号
                         ' Fixed at 00, the same DIV that ends the key.
                         SQL &= ",DIV = 00"                                            '識別番号

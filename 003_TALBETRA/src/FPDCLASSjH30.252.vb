@@ -40,10 +40,10 @@ Partial Public Class FPDCLASSjH30
 
                         Dim gHCD As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                         Dim gDIV As String = CStr(DIV)
-                        ' The key is the 4-digit year, six zeros, the raw prefecture code, column
-                        ' 2 and the table number padded to two digits. For example, year 2018,
-                        ' code "13", column 2 "101" and DIV 19 give "20180000001310119".
-                        Dim gCHKKEY As String = Date.Parse(gNENDO).ToString("yyyy") & "000000" & gHCD & JISYFDW2(2, i) & Int32.Parse(gDIV).ToString("00")
+                        ' For example, year 2018, code "13", column 2 "101" and DIV 19 give
+                        ' "20180000001310119". The insurer code goes into the key as three digits,
+                        ' so "5" and "005" give the same key.
+                        Dim gCHKKEY As String = Date.Parse(gNENDO).ToString("yyyy") & "000000" & gHCD & Val(JISYFDW2(2, i)).ToString("000") & Int32.Parse(gDIV).ToString("00")
 
                         ' Records are only copied when ワーク有 returns True for column 2 against
                         ' 保険者マスタ. Other records are skipped without any message.

@@ -47,11 +47,11 @@ Partial Public Class FPDCLASSjH30
                         '保険者特定（レコードキーの作成）
                         wrHokenjyaNo = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                         wrDIV = fn              'モード
-                        ' The key is year + "000000" + prefecture number + insurer code as read +
-                        ' two-digit slot. For example, 2018, "13", "001" and slot 28 give
-                        ' "20180000001300128". The UPDATE matches on this key alone, so any change
-                        ' to its layout adds new records instead of updating the old ones.
-                        wrKEY = DateTime.Parse(wrNENDO).ToString("yyyy") & "000000" & wrHokenjyaNo & JISYFDW2(2, j) & Integer.Parse(wrDIV).ToString("00")
+                        ' For example, 2018, "13", "001" and slot 28 give "20180000001300128". The
+                        ' UPDATE matches on this key alone, so any change to its layout adds new
+                        ' records instead of updating the old ones. The insurer code goes into the
+                        ' key as three digits, so "5" and "005" give the same key.
+                        wrKEY = DateTime.Parse(wrNENDO).ToString("yyyy") & "000000" & wrHokenjyaNo & Val(JISYFDW2(2, j)).ToString("000") & Integer.Parse(wrDIV).ToString("00")
 
                         ' Only insurers that pass the ワーク有 check on 保険者マスタ with SEL=1 are written.
                         ' Other rows are skipped without notice.

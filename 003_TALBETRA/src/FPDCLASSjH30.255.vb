@@ -26,7 +26,7 @@ Partial Public Class FPDCLASSjH30
                 If JISYFDW2(7, ITM) = "Y09001" And JI9年度 >= g開始年度 And JI9年度 <= g終了年度 Then
                     Dim JIY10SQLCOLUMN1 As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     Dim JIY10SQLCOLUMN2 As String = "00"
-                    Dim KEY As String = DateTime.Parse(JI9年度).ToString("yyyy") & "000000" & JIY10SQLCOLUMN1 & JISYFDW2(2, ITM) & Integer.Parse(JIY10SQLCOLUMN2).ToString("00")
+                    Dim KEY As String = DateTime.Parse(JI9年度).ToString("yyyy") & "000000" & JIY10SQLCOLUMN1 & Val(JISYFDW2(2, ITM)).ToString("000") & Integer.Parse(JIY10SQLCOLUMN2).ToString("00")
 
                     If ワーク有(JISYFDW2(2, ITM), "保険者マスタ", "HCD", "TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & "  And  SEL=1") Then
 

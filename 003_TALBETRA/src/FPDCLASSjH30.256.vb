@@ -29,7 +29,7 @@ Partial Public Class FPDCLASSjH30
                 If JISYFDW2(7, i) = "Y09002" And 年度 >= g開始年度 And 年度 <= g終了年度 Then
                     都道府県番号 = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     区分 = CStr(1)
-                    チェックキー = SQL文字列値(DateTime.Parse(年度).ToString("yyyy") & "000000" & 都道府県番号 & JISYFDW2(2, i) & Integer.Parse(区分).ToString("00"))
+                    チェックキー = SQL文字列値(DateTime.Parse(年度).ToString("yyyy") & "000000" & 都道府県番号 & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(区分).ToString("00"))
                     ' A row is written only when ワーク有 returns True for this insurer against 保険者マスタ
                     ' with TCD equal to the prefecture and SEL=1.
                     If ワーク有(JISYFDW2(2, i), "保険者マスタ", "HCD", "TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & "  And  SEL=1") Then
@@ -183,7 +183,7 @@ Partial Public Class FPDCLASSjH30
                 If JISYFDW2(7, i) = "Y09003" And 年度 >= g開始年度 And 年度 <= g終了年度 Then
                     都道府県番号 = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     区分 = CStr(2)
-                    チェックキー = SQL文字列値(DateTime.Parse(年度).ToString("yyyy") & "000000" & 都道府県番号 & JISYFDW2(2, i) & Integer.Parse(区分).ToString("00"))
+                    チェックキー = SQL文字列値(DateTime.Parse(年度).ToString("yyyy") & "000000" & 都道府県番号 & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(区分).ToString("00"))
                     If ワーク有(JISYFDW2(2, i), "保険者マスタ", "HCD", "TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & "  And  SEL=1") Then
                         sql = ""
                         sql &= "UPDATE JISY10"

@@ -46,10 +46,9 @@ Partial Public Class FPDCLASSjH30
                     mTCD = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     '区分
                     mDIV = 3
-                    ' For year 2030, prefecture "13", insurer "5" and DIV 3 (held as "3",
-                    ' formatted "03"), the key is "203000000013503". The insurer part uses field 2
-                    ' as read, not the padded HCD value, so "5" and "005" give different keys.
-                    mCHKKEY = DateTime.Parse(mDT).ToString("yyyy") & "000000" & mTCD & JISYFDW2(2, jj) & Int32.Parse(mDIV).ToString("00")
+                    ' The insurer code goes into the key as three digits, so "5" and "005" give the
+                    ' same key.
+                    mCHKKEY = DateTime.Parse(mDT).ToString("yyyy") & "000000" & mTCD & Val(JISYFDW2(2, jj)).ToString("000") & Int32.Parse(mDIV).ToString("00")
 
                     '保険者マスタ（保険者区分）チェック
                     If ワーク有(JISYFDW2(2, jj), "保険者マスタ", "HCD", "TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & "  And  SEL=1") = True Then
@@ -207,7 +206,7 @@ Partial Public Class FPDCLASSjH30
                     '区分
                     mDIV = "00"
                     ' Here DIV is "00", so every key ends in "00", for example "203000000013500".
-                    mCHKKEY = DateTime.Parse(mDT).ToString("yyyy") & "000000" & mTCD & JISYFDW2(2, jj) & Int32.Parse(mDIV).ToString("00")
+                    mCHKKEY = DateTime.Parse(mDT).ToString("yyyy") & "000000" & mTCD & Val(JISYFDW2(2, jj)).ToString("000") & Int32.Parse(mDIV).ToString("00")
 
                     '保険者マスタ（保険者区分）チェック
                     If ワーク有(JISYFDW2(2, jj), "保険者マスタ", "HCD", "TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & "  And  SEL=1") = True Then

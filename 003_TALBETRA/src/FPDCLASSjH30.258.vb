@@ -31,11 +31,9 @@ Partial Public Class FPDCLASSjH30
                     Dim 都道府県番号 As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     Dim DIV As String = "00"
 
-                    ' The key is the year, six zeros, the prefecture number, the insurer code from
-                    ' the sheet unpadded, and "00". For example, 2018, "13" and "5" give
-                    ' "201800000013500". The HCD column is padded to "005", so the key and HCD
-                    ' only line up when the sheet already holds three-digit codes.
-                    Dim k As String = (DateTime.Parse(g年度)).ToString("yyyy") & "000000" & 都道府県番号 & JISYFDW2(2, i) & Integer.Parse(DIV).ToString("00")
+                    ' The insurer code goes into the key as three digits, so "5" and "005" give the
+                    ' same key.
+                    Dim k As String = (DateTime.Parse(g年度)).ToString("yyyy") & "000000" & 都道府県番号 & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(DIV).ToString("00")
                     ' Insurers missing from the master for this prefecture with SEL=1 are skipped
                     ' without any error.
                     If ワーク有(JISYFDW2(2, i), "保険者マスタ", "HCD", "TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & "  And  SEL=1") Then

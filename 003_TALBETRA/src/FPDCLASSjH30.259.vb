@@ -31,7 +31,7 @@ Partial Public Class FPDCLASSjH30
 
                     B1 = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     H1 = "00"
-                    H2 = (Date.Parse(年度).ToString("yyyy") & "000000" & B1 & JISYFDW2(2, i1) & Integer.Parse(H1).ToString("00")).Replace("'", "''")
+                    H2 = (Date.Parse(年度).ToString("yyyy") & "000000" & B1 & Val(JISYFDW2(2, i1)).ToString("000") & Integer.Parse(H1).ToString("00")).Replace("'", "''")
                     chkKEY = H2
 
                     If ワーク有(JISYFDW2(2, i1), "保険者マスタ", "HCD", "TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & "  And  SEL=1") Then
@@ -214,7 +214,7 @@ Partial Public Class FPDCLASSjH30
 
                     B1 = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     H1 = 1
-                    H2 = (Date.Parse(年度).ToString("yyyy") & "000000" & B1 & JISYFDW2(2, i1) & Integer.Parse(H1).ToString("00")).Replace("'", "''")
+                    H2 = (Date.Parse(年度).ToString("yyyy") & "000000" & B1 & Val(JISYFDW2(2, i1)).ToString("000") & Integer.Parse(H1).ToString("00")).Replace("'", "''")
                     chkKEY = H2
 
                     If ワーク有(JISYFDW2(2, i1), "保険者マスタ", "HCD", "TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & "  And  SEL=1") Then

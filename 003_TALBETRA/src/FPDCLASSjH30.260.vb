@@ -37,11 +37,9 @@ Partial Public Class FPDCLASSjH30
                     ws保険者 = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     ws区分 = "00"
                     Dim wCHK年度保険者 As String
-                    ' Key layout is year, six zeros, prefecture code, raw insurer text, then a
-                    ' two-digit division. Example: year 2018, prefecture "13", column 2 "5" gives
-                    ' "201800000013500". The insurer part is not padded, so "5" and "005" make
-                    ' different keys even though HCD stores 005 for both.
-                    wCHK年度保険者 = DateTime.Parse(w年度).ToString("yyyy") & "000000" & ws保険者 & JISYFDW2(2, i) & Integer.Parse(ws区分).ToString("00")
+                    ' The insurer code goes into the key as three digits, so "5" and "005" give the
+                    ' same key.
+                    wCHK年度保険者 = DateTime.Parse(w年度).ToString("yyyy") & "000000" & ws保険者 & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(ws区分).ToString("00")
                     ' Only insurers that pass this check against 保険者マスタ, with the prefecture code
                     ' and SEL=1 as condition, are written. Other matching rows are skipped without
                     ' notice.
@@ -229,7 +227,7 @@ Partial Public Class FPDCLASSjH30
                     ' same year and insurer.
                     ws区分 = 1
                     Dim wCHK年度保険者 As String
-                    wCHK年度保険者 = DateTime.Parse(w年度).ToString("yyyy") & "000000" & ws保険者 & JISYFDW2(2, i) & Integer.Parse(ws区分).ToString("00")
+                    wCHK年度保険者 = DateTime.Parse(w年度).ToString("yyyy") & "000000" & ws保険者 & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(ws区分).ToString("00")
                     If ワーク有(JISYFDW2(2, i), "保険者マスタ", "HCD", "TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & "  And  SEL=1") = True Then
                         'UPDATE
                         stDIYFD = ""

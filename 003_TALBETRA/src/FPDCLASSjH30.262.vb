@@ -48,10 +48,10 @@ Partial Public Class FPDCLASSjH30
 
                     wTCD = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     wHCD = "00"
-                    ' The composite key is the four-digit year, "000000", the prefecture code, the
-                    ' insurer code as given, then "00". For year 2024, prefecture "13" and insurer
-                    ' "001" it is "20240000001300100".
-                    wKEY = System.DateTime.Parse(w年度).ToString("yyyy") & "000000" & wTCD & JISYFDW2(2, px) & Integer.Parse(wHCD).ToString("00")
+                    ' For year 2024, prefecture "13" and insurer "001" it is "20240000001300100".
+                    ' The insurer code goes into the key as three digits, so "5" and "005" give the
+                    ' same key.
+                    wKEY = System.DateTime.Parse(w年度).ToString("yyyy") & "000000" & wTCD & Val(JISYFDW2(2, px)).ToString("000") & Integer.Parse(wHCD).ToString("00")
 
                     ' A row is written only when this check against 保険者マスタ, for this prefecture
                     ' with SEL=1, returns True.

@@ -52,11 +52,9 @@ Partial Public Class FPDCLASSjH30
                     '現行クレーム追加・修正ロジックで使用している年度判定
                     key_TCD = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ '都道府県コード
                     key_HCD = "00" '保険者コード(00固定)
-                    ' The key is the 4-digit year, then "000000", then the prefecture code, then
-                    ' the raw insurer code text, then "00". For example, 2018, "13" and "001" give
-                    ' "20180000001300100". The insurer code is not padded here, unlike HCD, so "1"
-                    ' and "001" give different keys.
-                    wkchkkey = DateTime.Parse(WW_LW_NENDO).ToString("yyyy") & "000000" & key_TCD & JISYFDW2(2, WW_Ix) & Integer.Parse(key_HCD).ToString("00")
+                    ' For example, 2018, "13" and "001" give "20180000001300100". The insurer code
+                    ' goes into the key as three digits, so "5" and "005" give the same key.
+                    wkchkkey = DateTime.Parse(WW_LW_NENDO).ToString("yyyy") & "000000" & key_TCD & Val(JISYFDW2(2, WW_Ix)).ToString("000") & Integer.Parse(key_HCD).ToString("00")
 
                     '該当レコードを読む
                     If ワーク有(JISYFDW2(2, WW_Ix), "保険者マスタ", "HCD", "TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And SEL=1") = True Then

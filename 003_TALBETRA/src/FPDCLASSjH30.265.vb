@@ -43,11 +43,10 @@ Partial Public Class FPDCLASSjH30
                     '全国集計
                     Dim w県 As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     Dim wDIV As String = "00"
-                    ' The key is the year, six zeros, the prefecture from the argument, field 2 as
-                    ' stored and DIV. For example, year 2018, prefecture "13" and insurer "001"
-                    ' give "20180000001300100". Field 2 is not padded here, unlike the HCD column,
-                    ' so "1" and "001" make different keys.
-                    Dim wCHKKEY As String = "" & DateTime.Parse(wNENDO).ToString("yyyy") & "000000" & w県 & JISYFDW2(2, wrec) & Integer.Parse(wDIV).ToString("00")
+                    ' For example, year 2018, prefecture "13" and insurer "001" give
+                    ' "20180000001300100". The insurer code goes into the key as three digits, so
+                    ' "5" and "005" give the same key.
+                    Dim wCHKKEY As String = "" & DateTime.Parse(wNENDO).ToString("yyyy") & "000000" & w県 & Val(JISYFDW2(2, wrec)).ToString("000") & Integer.Parse(wDIV).ToString("00")
                     ' The period always starts on 1 May of the record's year, as in "2018/05/01",
                     ' and ETUKI is derived from it.
                     Dim wSTUKI As String = DateTime.Parse(wNENDO).ToString("yyyy") & "/05/01"

@@ -43,11 +43,10 @@ Partial Public Class FPDCLASSjH30
 
                     Dim p相手県のトドウフケン As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     Dim p相手県のDIV As String = "00"
-                    ' CHKKEY is the four-digit year, six zeros, the prefecture code, the insurer
-                    ' code as raw text and "00". For year 2023, prefecture "13" and insurer "101",
-                    ' the key is "20230000001310100". The insurer part is not padded, so "7" and
-                    ' "007" give different keys and match different rows.
-                    Dim pCHKKEY As String = DateTime.Parse(p年度).ToString("yyyy") & "000000" & p相手県のトドウフケン & JISYFDW2(2, ix) & Integer.Parse(p相手県のDIV).ToString("00")
+                    ' For year 2023, prefecture "13" and insurer "101", the key is
+                    ' "20230000001310100". The insurer code goes into the key as three digits, so
+                    ' "5" and "005" give the same key.
+                    Dim pCHKKEY As String = DateTime.Parse(p年度).ToString("yyyy") & "000000" & p相手県のトドウフケン & Val(JISYFDW2(2, ix)).ToString("000") & Integer.Parse(p相手県のDIV).ToString("00")
 
                     ' Records are skipped unless the insurer code appears in 保険者マスタ for the chosen
                     ' prefecture with SEL=1.

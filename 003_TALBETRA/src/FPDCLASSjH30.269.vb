@@ -48,11 +48,10 @@ Partial Public Class FPDCLASSjH30
 
                     Dim 市町村番号 As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     Dim 局 As String = "00"
-                    ' CHKKEY joins the year, six zeros, the prefecture number, the row's raw
-                    ' insurer code and the two-digit 局. For example, 2018 with "13" and "001"
-                    ' gives "20180000001300100". Existing rows are found only if this layout stays
-                    ' the same between runs.
-                    Dim CHKKEY As String = (DateTime.Parse(年度).ToString("yyyy")) & "000000" & 市町村番号 & JISYFDW2(2, i) & Integer.Parse(局).ToString("00")
+                    ' For example, 2018 with "13" and "001" gives "20180000001300100". Existing rows
+                    ' are found only if this layout stays the same between runs. The insurer code
+                    ' goes into the key as three digits, so "5" and "005" give the same key.
+                    Dim CHKKEY As String = (DateTime.Parse(年度).ToString("yyyy")) & "000000" & 市町村番号 & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(局).ToString("00")
                     ' The filter restricts the 保険者マスタ lookup to the given prefecture number and to
                     ' SEL=1. Rows whose insurer code is not found there are skipped.
                     If ワーク有(JISYFDW2(2, i), "保険者マスタ", "HCD", "TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And SEL=1") Then

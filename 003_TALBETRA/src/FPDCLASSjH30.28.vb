@@ -26,7 +26,7 @@ Partial Public Class FPDCLASSjH30
                 If JISYFDW2(7, wRenban) = "Y06001" And JISYFDW2(3, wRenban) = "01" And wNendo >= g開始年度 And wNendo <= g終了年度 Then
                     Dim wTCD As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     Dim wHCD As String = "00"
-                    Dim wCHKKEY As String = Date.Parse(wNendo).ToString("yyyy") & "000000" & wTCD & JISYFDW2(2, wRenban) & Integer.Parse(wHCD).ToString("00")
+                    Dim wCHKKEY As String = Date.Parse(wNendo).ToString("yyyy") & "000000" & wTCD & Val(JISYFDW2(2, wRenban)).ToString("000") & Integer.Parse(wHCD).ToString("00")
 
                     '-- 手入力データ項目の場合、現在処理年度の和暦を確定する
                     Dim wJ0012 As String = JISYFDW2(9, wRenban).Substring(0, 2) & JISYFDW2(10, wRenban).Substring(0, 2) & JISYFDW2(11, wRenban).Substring(0, 2)

@@ -60,7 +60,7 @@ Partial Public Class FPDCLASSjH30
 
                     div = 4
 
-                    hCHKKEY = Date.Parse(hNENDO).ToString("yyyy") & "000000" & kCd & JISYFDW2(2, j) & Integer.Parse(div).ToString("00")
+                    hCHKKEY = Date.Parse(hNENDO).ToString("yyyy") & "000000" & kCd & Val(JISYFDW2(2, j)).ToString("000") & Integer.Parse(div).ToString("00")
 
                     hJ0012b = JISYFDW2(8, j).Substring(0, 2) + JISYFDW2(9, j).Substring(0, 2) + JISYFDW2(10, j).Substring(0, 2)
                     If hJ0012b <> "" Then

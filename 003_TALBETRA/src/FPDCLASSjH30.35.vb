@@ -56,10 +56,9 @@ Partial Public Class FPDCLASSjH30
                     Dim sDIV As String = CStr(1)
 
                     ' For example, year 2022, prefecture "13" and insurer "005" give "2022" &
-                    ' "000000" & "13" & "005" & "01" = "20220000001300501". The insurer code is
-                    ' used as the import text, not the padded HCD value. An insurer imported with
-                    ' different padding therefore gets a different key.
-                    Dim sKEY As String = Date.Parse(nendo).ToString("yyyy") & "000000" & s事業所番号 & JISYFDW2(2, i) & Integer.Parse(sDIV).ToString("00")
+                    ' "000000" & "13" & "005" & "01" = "20220000001300501". The insurer code goes
+                    ' into the key as three digits, so "5" and "005" give the same key.
+                    Dim sKEY As String = Date.Parse(nendo).ToString("yyyy") & "000000" & s事業所番号 & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(sDIV).ToString("00")
 
                     ' The start date is YYMMDD, taken from the first two characters of fields 9,
                     ' 10 and 11. A field shorter than two characters makes Substring throw, which

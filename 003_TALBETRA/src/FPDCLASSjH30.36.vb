@@ -59,7 +59,7 @@ Partial Public Class FPDCLASSjH30
 
                     w保険者CD = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     w履歴番号 = 1
-                    wチェックキー = DateTime.Parse(w年度西暦).ToString("yyyy") & "000000" & w保険者CD & JISYFDW2(2, i) & Integer.Parse(w履歴番号).ToString("00")
+                    wチェックキー = DateTime.Parse(w年度西暦).ToString("yyyy") & "000000" & w保険者CD & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(w履歴番号).ToString("00")
                     '******Ver.H30.4～対応*********
                     w交付税単位費用積算_a26_01 = JISYFDW2(10, i)
                     w交付税単位費用積算_a27_01 = JISYFDW2(17, i)

@@ -36,7 +36,7 @@ Partial Public Class FPDCLASSjH30
 
                     Dim sWk共通TCD As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     Dim sWk共通DIV As String = 2
-                    Dim sWk共通CHKKEY As String = DateTime.Parse(sWk事業開始年度).ToString("yyyy") & "000000" & sWk共通TCD & JISYFDW2(2, i) & Integer.Parse(sWk共通DIV).ToString("00")
+                    Dim sWk共通CHKKEY As String = DateTime.Parse(sWk事業開始年度).ToString("yyyy") & "000000" & sWk共通TCD & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(sWk共通DIV).ToString("00")
 
                     Dim sWk通番1101 As String = JISYFDW2(10, i)
                     Dim sWk通番1201 As String = JISYFDW2(14, i)

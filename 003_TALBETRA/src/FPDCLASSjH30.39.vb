@@ -39,7 +39,7 @@ Partial Public Class FPDCLASSjH30
 
                     Dim pTCD As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     Dim pDIV As String = CInt(2)
-                    Dim pCHKKEY As String = Date.Parse(ad7).ToString("yyyy") & "000000" & pTCD & JISYFDW2(2, i) & Integer.Parse(pDIV).ToString("00")
+                    Dim pCHKKEY As String = Date.Parse(ad7).ToString("yyyy") & "000000" & pTCD & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(pDIV).ToString("00")
 
                     '事業評価票保健事業コード
                     Dim l事業評価票保健事業コード As String = JISYFDW2(10, i)

@@ -22,7 +22,7 @@ Partial Public Class FPDCLASSjH30
 				If JISYFDW2(7, intI) = "Y06004" And JISYFDW2(3, intI) = "01" And dtJISYFDW >= g開始年度 And dtJISYFDW <= g終了年度 Then
 					Dim wTCD As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
 					Dim wDIV As String = 3
-					Dim wCHKKEY As String = Date.Parse(dtJISYFDW).ToString("yyyy") & "000000" & wTCD & JISYFDW2(2, intI) & Integer.Parse(wDIV).ToString("00")
+					Dim wCHKKEY As String = Date.Parse(dtJISYFDW).ToString("yyyy") & "000000" & wTCD & Val(JISYFDW2(2, intI)).ToString("000") & Integer.Parse(wDIV).ToString("00")
 					If ワーク有(JISYFDW2(2, intI), "保険者マスタ", "HCD", "TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And SEL=1") = True Then
 						Dim w200101 As String = JISYFDW2(10, intI)
 						Dim w200201 As String = JISYFDW2(14, intI)

@@ -32,7 +32,7 @@ Partial Public Class FPDCLASSjH30
 
                     Dim L項目1 As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ '保険者都道府県
                     Dim L項目2 As String = "00" 'DIV
-                    Dim L項目3 As String = DateTime.Parse(sNENDO).ToString("yyyy") & "000000" & L項目1 & JISYFDW2(2, i1) & Integer.Parse(L項目2).ToString("00")
+                    Dim L項目3 As String = DateTime.Parse(sNENDO).ToString("yyyy") & "000000" & L項目1 & Val(JISYFDW2(2, i1)).ToString("000") & Integer.Parse(L項目2).ToString("00")
                     Dim L項目4 As String = JISYFDW2(10, i1)  'J100101
                     Dim L項目5 As String = JISYFDW2(14, i1)  'J100102
                     Dim L項目6 As String = JISYFDW2(18, i1)  'J100103

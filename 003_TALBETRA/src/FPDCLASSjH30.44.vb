@@ -50,10 +50,9 @@ Partial Public Class FPDCLASSjH30
                 Dim W同一識別番号 As String = "00"
                 ' CHKKEY is the only match key of the UPDATE. Example: year 2018, prefecture "13"
                 ' and column 2 "101" give "2018" & "000000" & "13" & "101" & "00" =
-                ' "20180000001310100". Column 2 enters the key as raw text, while the HCD column
-                ' gets Val(...).ToString("000"). The key therefore keeps column 2 exactly as
-                ' imported, and HCD is the normalized form.
-                Dim W都道府県保険者番号 As String = System.DateTime.Parse(W年度).ToString("yyyy") & "000000" & W都道府県番号 & JISYFDW2(2, IntI) & Integer.Parse(W同一識別番号).ToString("00")
+                ' "20180000001310100". The insurer code goes into the key as three digits, so "5"
+                ' and "005" give the same key.
+                Dim W都道府県保険者番号 As String = System.DateTime.Parse(W年度).ToString("yyyy") & "000000" & W都道府県番号 & Val(JISYFDW2(2, IntI)).ToString("000") & Integer.Parse(W同一識別番号).ToString("00")
 
                 ' Columns 10 to 42, in steps of four, hold the nine REC 03 codes. Each code is
                 ' followed by three numeric columns: 11 to 13 for the first code, up to 43 to 45

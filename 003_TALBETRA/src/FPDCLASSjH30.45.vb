@@ -16,7 +16,7 @@ Partial Public Class FPDCLASSjH30
                 If JISYFDW2(7, i) = "Y06006" And JISYFDW2(3, i) = "01" And W_NENDO >= g開始年度 And W_NENDO <= g終了年度 Then
                     Dim 都道府県番号 As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     Dim 施設等区分 As String = "00"
-                    Dim Wﾁｪｯｸｷｰ As String = DateTime.Parse(W_NENDO).ToString("yyyy") & "000000" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & JISYFDW2(2, i) & Integer.Parse(施設等区分).ToString("00")
+                    Dim Wﾁｪｯｸｷｰ As String = DateTime.Parse(W_NENDO).ToString("yyyy") & "000000" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(施設等区分).ToString("00")
                     Dim Wｻｰﾋﾞｽｺｰﾄﾞ30001(4) As String
                     Wｻｰﾋﾞｽｺｰﾄﾞ30001(0) = JISYFDW2(10, i)
                     Wｻｰﾋﾞｽｺｰﾄﾞ30001(1) = JISYFDW2(14, i)

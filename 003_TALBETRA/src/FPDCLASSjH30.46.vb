@@ -55,7 +55,7 @@ Partial Public Class FPDCLASSjH30
 
                     Dim wTCD As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     Dim wDIV As String = "00"
-                    CHKkey = DateTime.Parse(WW_NENDOym).ToString("yyyy") & "000000" & wTCD & JISYFDW2(2, i) & Integer.Parse(wDIV).ToString("00")
+                    CHKkey = DateTime.Parse(WW_NENDOym).ToString("yyyy") & "000000" & wTCD & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(wDIV).ToString("00")
 
                     WW_J300101 = JISYFDW2(10, i)
                     WW_J300102 = JISYFDW2(14, i)

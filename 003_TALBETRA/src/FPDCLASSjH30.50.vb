@@ -24,7 +24,7 @@ Partial Public Class FPDCLASSjH30
                 If JISYFDW2(7, i) = "Y06011" And JISYFDW2(3, i) = "01" And s作成年度 >= g開始年度 And s作成年度 <= g終了年度 Then
                     Dim wtihodana As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     Dim wwt As String = "00"
-                    Dim g主キー As String = DateTime.Parse(s作成年度).ToString("yyyy") & "000000" & wtihodana & JISYFDW2(2, i) & Integer.Parse(wwt).ToString("00")
+                    Dim g主キー As String = DateTime.Parse(s作成年度).ToString("yyyy") & "000000" & wtihodana & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(wwt).ToString("00")
                     Dim g事業機構名称１101 As String = JISYFDW2(10, i)
                     Dim g事業機構名称１201 As String = JISYFDW2(14, i)
                     Dim g事業機構名称１301 As String = JISYFDW2(18, i)

@@ -30,7 +30,7 @@ Partial Public Class FPDCLASSjH30
                 Dim NendoWork As String = CStr(Date.Parse(nenka.Substring(0, 4) & "/" & nenka.Substring(4, 2) & "/" & nenka.Substring(6, 2)))
                 If JISYFDW2(7, k) = g様式 And JISYFDW2(3, k) = "01" And NendoWork >= g開始年度 And NendoWork <= g終了年度 Then
                     Dim 市町村コード As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
-                    Dim CHKKEY As String = Date.Parse(NendoWork).ToString("yyyy") & "000000" & 市町村コード & JISYFDW2(2, k) & gDIV.ToString("00")
+                    Dim CHKKEY As String = Date.Parse(NendoWork).ToString("yyyy") & "000000" & 市町村コード & Val(JISYFDW2(2, k)).ToString("000") & gDIV.ToString("00")
 
                     Dim w_j1003_01 As String = JISYFDW2(10, k)
                     Dim w_j1003_02 As String = JISYFDW2(14, k)

@@ -19,7 +19,7 @@ Partial Public Class FPDCLASSjH30
                     If nendo >= g開始年度 And nendo <= g終了年度 Then
                         Dim gﾄﾄﾞｳﾌｹﾝｺｰﾄﾞ As String = ""
                         gﾄﾄﾞｳﾌｹﾝｺｰﾄﾞ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
-                        Dim chkkey As String = Date.Parse(nendo).ToString("yyyy") & "000000" & gﾄﾄﾞｳﾌｹﾝｺｰﾄﾞ & JISYFDW2(2, I) & gDIV.ToString("00")
+                        Dim chkkey As String = Date.Parse(nendo).ToString("yyyy") & "000000" & gﾄﾄﾞｳﾌｹﾝｺｰﾄﾞ & Val(JISYFDW2(2, I)).ToString("000") & gDIV.ToString("00")
 
                         Dim w地域特定政策事業コード_２２ As String = JISYFDW2(10, I)
                         Dim w地域特定政策事業コード_２３ As String = JISYFDW2(14, I)

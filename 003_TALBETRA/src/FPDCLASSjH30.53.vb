@@ -24,7 +24,7 @@ Partial Public Class FPDCLASSjH30
                 If JISYFDW2(7, i) = "Y06011" And JISYFDW2(3, i) = "03" And g年度 >= g開始年度 And g年度 <= g終了年度 Then
                     Dim g都道府県コード番号 As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     Dim g事業所コード番号 As String = "00"
-                    Dim CHKKEY As String = DateTime.Parse(g年度).ToString("yyyy") & "000000" & g都道府県コード番号 & JISYFDW2(2, i) & Integer.Parse(g事業所コード番号).ToString("00")
+                    Dim CHKKEY As String = DateTime.Parse(g年度).ToString("yyyy") & "000000" & g都道府県コード番号 & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(g事業所コード番号).ToString("00")
                     Dim A区分 As String
                     Dim B1区分マスタ As String
                     Dim B2区分マスタ As String

@@ -46,13 +46,10 @@ Partial Public Class FPDCLASSjH30
                 If JISYFDW2(7, i) = g様式 And JISYFDW2(3, i) = "01" And s年度 >= g開始年度 And s年度 <= g終了年度 Then
 
                     Dim p都道府県番号 As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
-                    ' The key is the four-digit year, six zeros, the prefecture number, the raw
-                    ' HCD text from row 2, then gDIV as two digits. For example, year 2018,
-                    ' prefecture "13", HCD "005" and gDIV 1 give "20180000001300501". The key uses
-                    ' the HCD text as it stands, but the HCD column is written as
-                    ' Val(...).ToString("000"). An unpadded HCD therefore produces a different key
-                    ' for the same insurer.
-                    Dim s出力ID As String = Date.Parse(s年度).ToString("yyyy") & "000000" & p都道府県番号 & JISYFDW2(2, i) & gDIV.ToString("00")
+                    ' The key is the four-digit year, six zeros, the prefecture number, the HCD
+                    ' from row 2 as three digits, then gDIV as two digits. For example, year 2018,
+                    ' prefecture "13", HCD "005" and gDIV 1 give "20180000001300501".
+                    Dim s出力ID As String = Date.Parse(s年度).ToString("yyyy") & "000000" & p都道府県番号 & Val(JISYFDW2(2, i)).ToString("000") & gDIV.ToString("00")
                     ' ワーク有 is called with the HCD text and the condition "TCD=<prefecture> And
                     ' SEL=1". A record is written only when it returns True.
                     If ワーク有(JISYFDW2(2, i), "保険者マスタ", "HCD", "TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And SEL=1") = True Then

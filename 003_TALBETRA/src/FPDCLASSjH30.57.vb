@@ -23,7 +23,7 @@ Partial Public Class FPDCLASSjH30
                     Dim w事業所記号コード_みなし As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     Dim w証券区分 As String = CStr(2)
 
-                    Dim wCHKKEY As String = DateTime.Parse(a年度).ToString("yyyy") & "000000" & w事業所記号コード_みなし & JISYFDW2(2, ix) & Integer.Parse(w証券区分).ToString("00")
+                    Dim wCHKKEY As String = DateTime.Parse(a年度).ToString("yyyy") & "000000" & w事業所記号コード_みなし & Val(JISYFDW2(2, ix)).ToString("000") & Integer.Parse(w証券区分).ToString("00")
 
                     If ワーク有(JISYFDW2(2, ix), "保険者マスタ", "HCD", "TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And SEL=1") = True Then
 

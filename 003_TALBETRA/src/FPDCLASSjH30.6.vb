@@ -53,12 +53,10 @@ Partial Public Class FPDCLASSjH30
 
                     ' Yearly records have no month, so the month part of the key is always "00".
                     Dim w月 As String = "00"
-                    ' The key is the four-digit year, six zeros, the prefecture argument, the
-                    ' insurer code text exactly as read, then the month "00". For example, year
-                    ' 2005, prefecture "13" and insurer "123" give "20050000001312300". HCD is
-                    ' written in its zero-padded form instead, so insurer text "12" and "012"
-                    ' produce different keys even though both store HCD 12.
-                    Dim wCHKKEY As String = DateTime.Parse(wNENDO).ToString("yyyy") & "000000" & w都道府県 & JISYFDW2(2, i) & Integer.Parse(w月).ToString("00")
+                    ' For example, year 2005, prefecture "13" and insurer "123" give
+                    ' "20050000001312300". The insurer code goes into the key as three digits, so
+                    ' "5" and "005" give the same key.
+                    Dim wCHKKEY As String = DateTime.Parse(wNENDO).ToString("yyyy") & "000000" & w都道府県 & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(w月).ToString("00")
                     ' Single quotes are doubled so the key can sit inside a SQL string literal in
                     ' both the SET and the WHERE clause.
                     Dim wCHKKEYLiteral As String = wCHKKEY.Replace("'", "''")

@@ -80,11 +80,10 @@ ByVal gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ As String) As Boolean
                     JISIMEI_BANGOU = CStr(1)
 
                     Dim hantei As String
-                    ' CHKKEY is the year, six zeros, the prefecture code, the insurer text as
-                    ' imported and "01". Year 2018, prefecture 13 and insurer 101 give
-                    ' 20180000001310101. The insurer part is not padded the way HCD is, so "7" and
-                    ' "007" yield different keys and so different rows.
-                    hantei = Date.Parse(nendo).ToString("yyyy") & "000000" & HOKENSYA_BANGOU & Replace(JISYFDW2(2, cnt), "'", "''") & Integer.Parse(JISIMEI_BANGOU).ToString("00")
+                    ' CHKKEY is the year, six zeros, the prefecture code, the insurer code as three
+                    ' digits and "01". Year 2018, prefecture 13 and insurer 101 give
+                    ' 20180000001310101. "7" and "007" yield the same key.
+                    hantei = Date.Parse(nendo).ToString("yyyy") & "000000" & HOKENSYA_BANGOU & Val(JISYFDW2(2, cnt)).ToString("000") & Integer.Parse(JISIMEI_BANGOU).ToString("00")
 
                     Dim hosyaadd As Boolean
                     ' Only insurers for which ワーク有 returns True against 保険者マスタ HCD, with TCD equal

@@ -50,7 +50,7 @@ Partial Public Class FPDCLASSjH30
 
                 If JISYFDW2(7, j) = g様式 And JISYFDW2(3, j) = "02" And y日付西暦 >= g開始年度 And y日付西暦 <= g終了年度 Then
                     pI = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
-                    pR = DateTime.Parse(y日付西暦).ToString("yyyy") & "000000" & pI & JISYFDW2(2, j) & gDIV.ToString("00")
+                    pR = DateTime.Parse(y日付西暦).ToString("yyyy") & "000000" & pI & Val(JISYFDW2(2, j)).ToString("000") & gDIV.ToString("00")
 
                     pJ3024 = JISYFDW2(10, j)
                     pJ3034 = JISYFDW2(14, j)

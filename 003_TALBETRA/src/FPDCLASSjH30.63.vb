@@ -40,7 +40,7 @@ Partial Public Class FPDCLASSjH30
 
                     Dim g保険者番号 As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     Dim g区分 As String = 1
-                    Dim gCHKKEY As String = Date.Parse(g年度).ToString("yyyy") & "000000" & g保険者番号 & JISYFDW2(2, I) & Integer.Parse(g区分).ToString("00")
+                    Dim gCHKKEY As String = Date.Parse(g年度).ToString("yyyy") & "000000" & g保険者番号 & Val(JISYFDW2(2, I)).ToString("000") & Integer.Parse(g区分).ToString("00")
 
 
                     Dim wJ30021 As String = JISYFDW2(10, I)

@@ -24,7 +24,7 @@ Partial Public Class FPDCLASSjH30
                 If JISYFDW2(7, i) = "Y06021" And JISYFDW2(3, i) = "01" And 年度 >= g開始年度 And 年度 <= g終了年度 Then
                     Dim TTT_TCD As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     Dim TTT_DIV As String = "00"
-                    Dim TTT_CHKKEY As String = Date.Parse(年度).ToString("yyyy") & "000000" & TTT_TCD & JISYFDW2(2, i) & Integer.Parse(TTT_DIV).ToString("00")
+                    Dim TTT_CHKKEY As String = Date.Parse(年度).ToString("yyyy") & "000000" & TTT_TCD & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(TTT_DIV).ToString("00")
                     Dim NNN_J100101 As String = JISYFDW2(10, i)
                     Dim NNN_J100102 As String = JISYFDW2(14, i)
                     Dim NNN_J100103 As String = JISYFDW2(18, i)

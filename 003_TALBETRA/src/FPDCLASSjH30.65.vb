@@ -33,7 +33,7 @@ Partial Public Class FPDCLASSjH30
                     Dim w保険者番号 As String = "00"
                     Dim wCHKKEY As String = DateTime.Parse(w年度).ToString("yyyy") & "000000" & _
                                             w都道府県番号 & _
-                                            JISYFDW2(2, i4) & _
+                                            Val(JISYFDW2(2, i4)).ToString("000") & _
                                             Integer.Parse(w保険者番号).ToString("00")
 
                     Dim w事業番号109_01 As String

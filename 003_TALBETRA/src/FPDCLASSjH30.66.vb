@@ -42,7 +42,7 @@ Partial Public Class FPDCLASSjH30
 
                     strTCD = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     strDIV = CStr(2)
-                    strCHKKEY = Date.Parse(strNENDO).ToString("yyyy") & "000000" & strTCD & JISYFDW2(2, ix) & Integer.Parse(strDIV).ToString("00")
+                    strCHKKEY = Date.Parse(strNENDO).ToString("yyyy") & "000000" & strTCD & Val(JISYFDW2(2, ix)).ToString("000") & Integer.Parse(strDIV).ToString("00")
                     If ワーク有(JISYFDW2(2, ix), "保険者マスタ", "HCD", "TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And SEL=1") = False Then
                         GoTo SKIP01
                     End If

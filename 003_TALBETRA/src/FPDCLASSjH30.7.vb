@@ -23,7 +23,7 @@ Partial Public Class FPDCLASSjH30
                 If JISYFDW2(7, r) = "NC11" And JISYFDW2(3, r) = "01" And W_NENDO >= g開始年度 And W_NENDO <= g終了年度 Then
                     Dim s都道府県番号 As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     Dim s実施機関記号 As String = "00"
-                    Dim sKEY2 As String = Date.Parse(W_NENDO).ToString("yyyy") & "000000" & s都道府県番号 & JISYFDW2(2, r) & Integer.Parse(s実施機関記号).ToString("00")
+                    Dim sKEY2 As String = Date.Parse(W_NENDO).ToString("yyyy") & "000000" & s都道府県番号 & Val(JISYFDW2(2, r)).ToString("000") & Integer.Parse(s実施機関記号).ToString("00")
 
                     '保険者番号チェック
                     If ワーク有(JISYFDW2(2, r), "保険者マスタ", "HCD", "TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And SEL=1") = True Then

@@ -55,14 +55,11 @@ Partial Public Class FPDCLASSjH30
                     Dim wﾄﾄﾞｳﾌｹﾝ As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ                             ''道府県
                     '保険者は抽出時にセットされている
                     Dim w全年度 As String = "00"                                      ''全年度
-                    ' CHKKEY is built from five parts: the four-digit year, six zeros, the
-                    ' prefecture parameter, field 2 as imported, and "00". Year 2019, prefecture
-                    ' "13" and insurer "001" give "2019000000" & "13" & "001" & "00" =
-                    ' "20190000001300100". Field 2 goes in untouched, while HCD is written through
-                    ' Val(...).ToString("000"). So "1" and "001" produce different keys for the
-                    ' same HCD. Date.Parse(w年度) reads back the culture text made at 25, so it
-                    ' needs the same culture.
-                    Dim wCHKKEY As String = Date.Parse(w年度).ToString("yyyy") & "000000" & wﾄﾄﾞｳﾌｹﾝ & JISYFDW2(2, i) & Integer.Parse(w全年度).ToString("00")
+                    ' Year 2019, prefecture "13" and insurer "001" give "2019000000" & "13" & "001"
+                    ' & "00" = "20190000001300100". Date.Parse(w年度) reads back the culture text made
+                    ' at 25, so it needs the same culture. The insurer code goes into the key as
+                    ' three digits, so "5" and "005" give the same key.
+                    Dim wCHKKEY As String = Date.Parse(w年度).ToString("yyyy") & "000000" & wﾄﾄﾞｳﾌｹﾝ & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(w全年度).ToString("00")
 
 
                     ' Fields 9 and 14 shorter than six characters, or Nothing, count as blank.

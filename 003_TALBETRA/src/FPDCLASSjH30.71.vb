@@ -45,7 +45,7 @@ Partial Public Class FPDCLASSjH30
                 If (JISYFDW2(7, ix) = "Y06031" And JISYFDW2(3, ix) = "04" And a作成年月日 >= g開始年度 And a作成年月日 <= g終了年度) Then
                     a市町村コード = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     a枝番 = "00"
-                    aCHKKEY = Date.Parse(a作成年月日).ToString("yyyy") & "000000" & a市町村コード & JISYFDW2(2, ix) & Integer.Parse(a枝番).ToString("00")
+                    aCHKKEY = Date.Parse(a作成年月日).ToString("yyyy") & "000000" & a市町村コード & Val(JISYFDW2(2, ix)).ToString("000") & Integer.Parse(a枝番).ToString("00")
 
                     a従前更新用会計名 = JISYFDW2(20, ix)
                     b従前更新用会計名 = JISYFDW2(27, ix)

@@ -29,7 +29,7 @@ Partial Public Class FPDCLASSjH30
 
                     Dim tTCD As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     Dim tDIV As String = 1
-                    Dim tCHKKEY As String = DateTime.Parse(sNENDO).ToString("yyyy") & "000000" & tTCD & JISYFDW2(2, r) & Integer.Parse(tDIV).ToString("00")
+                    Dim tCHKKEY As String = DateTime.Parse(sNENDO).ToString("yyyy") & "000000" & tTCD & Val(JISYFDW2(2, r)).ToString("000") & Integer.Parse(tDIV).ToString("00")
                     Dim t附表事業名_J300401 As String = JISYFDW2(10, r)
                     Dim t附表事業名_J300402 As String = JISYFDW2(17, r)
                     Dim t附表事業名_J300403 As String = JISYFDW2(24, r)

@@ -59,11 +59,9 @@ Partial Public Class FPDCLASSjH30
                     Dim ｗTCD = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     Dim ｗDIV = "00"
 
-                    ' The check key is year & "000000" & prefecture code & insurer code & "00",
-                    ' taken from the raw input text. For example, 2017, "13" and "123" give
-                    ' "20170000001312300". Because the key is not normalised, "013" and "13"
-                    ' produce different keys, so the update misses and a second row is inserted.
-                    Dim ｗCHKKEY1 = DateTime.Parse(w提出年月).ToString("yyyy") & "000000" & ｗTCD & JISYFDW2(2, i) & Integer.Parse(ｗDIV).ToString("00")
+                    ' For example, 2017, "13" and "123" give "20170000001312300". The insurer code
+                    ' goes into the key as three digits, so "5" and "005" give the same key.
+                    Dim ｗCHKKEY1 = DateTime.Parse(w提出年月).ToString("yyyy") & "000000" & ｗTCD & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(ｗDIV).ToString("00")
                     ' Apostrophes are doubled because the key is embedded in single-quoted SQL
                     ' text.
                     Dim ｗCHKKEYLIT = ｗCHKKEY1.Replace("'", "''")

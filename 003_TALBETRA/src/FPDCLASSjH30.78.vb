@@ -27,11 +27,10 @@ Partial Public Class FPDCLASSjH30
                 If JISYFDW2(7, i) = "Y6B" And 審査年 >= g開始年度 And 審査年 <= g終了年度 Then
                     Dim s都道府県番号 As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     Dim s保険者番号 As String = "00"
-                    ' The key is built from the raw text of the prefecture and insurer, not the
-                    ' padded values. For year 2018, prefecture "13" and insurer "123", it is
-                    ' "2018" & "000000" & "13" & "123" & "00" = "20180000001312300". Insurer "12"
-                    ' and "012" therefore give different keys.
-                    Dim wCHKKEY As String = DateTime.Parse(審査年).ToString("yyyy") & "000000" & s都道府県番号 & JISYFDW2(2, i) & Integer.Parse(s保険者番号).ToString("00")
+                    ' For year 2018, prefecture "13" and insurer "123", it is "2018" & "000000" &
+                    ' "13" & "123" & "00" = "20180000001312300". The insurer code goes into the key
+                    ' as three digits, so "5" and "005" give the same key.
+                    Dim wCHKKEY As String = DateTime.Parse(審査年).ToString("yyyy") & "000000" & s都道府県番号 & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(s保険者番号).ToString("00")
 
                     If ワーク有(JISYFDW2(2, i), "保険者マスタ", "HCD", "TCD=" & Val(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & "  And  " & "SEL=1") = True Then
                         SQL = ""

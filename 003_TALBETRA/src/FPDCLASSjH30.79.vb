@@ -129,12 +129,12 @@ Partial Public Class FPDCLASSjH30
                     TCD = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     ' HCD is always "00" here, so the key always ends in "00".
                     HCD = "00"
-                    ' CHKKEY is four-digit year + "000000" + caller's TCD + the raw HCD text from
-                    ' the row + "00". For example, year 2025, TCD "13" and HCD "001" give
-                    ' "20250000001300100". The UPDATE finds an existing row only through this
-                    ' exact text, so any change to the layout makes every existing row look
-                    ' missing and leads to inserts instead.
-                    DIV = DateTime.Parse(NENDO).ToString("yyyy") & "000000" & TCD & JISYFDW2(2, i) & Integer.Parse(HCD).ToString("00")
+                    ' For example, year 2025, TCD "13" and HCD "001" give "20250000001300100". The
+                    ' UPDATE finds an existing row only through this exact text, so any change to
+                    ' the layout makes every existing row look missing and leads to inserts instead.
+                    ' The insurer code goes into the key as three digits, so "5" and "005" give the
+                    ' same key.
+                    DIV = DateTime.Parse(NENDO).ToString("yyyy") & "000000" & TCD & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(HCD).ToString("00")
                     ' Rows whose insurer code fails this check against 保険者マスタ with SEL=1 are
                     ' skipped without any message.
                     If ワーク有(JISYFDW2(2, i), "保険者マスタ", "HCD", "SEL=1") = True Then
@@ -156,10 +156,8 @@ Partial Public Class FPDCLASSjH30
                         ' Val drops leading zeros, so "01" is written as 1. The CHKKEY above keeps
                         ' the caller's text unchanged.
                         sSQL = sSQL & ",TCD = " & Val(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ)
-                        ' The HCD column gets the value padded to three digits, but CHKKEY is
-                        ' built from the raw row text. A row holding "7" therefore writes HCD 007
-                        ' with a key ending "...13700", while a row holding "007" writes the same
-                        ' HCD under a different key. The value is written without quotes.
+                        ' The HCD column gets the value padded to three digits, as CHKKEY does.
+                        ' The value is written without quotes.
                         sSQL = sSQL & ",HCD = " & Val(JISYFDW2(2, i)).ToString("000")
                         sSQL = sSQL & ",DIV = " & "00"
                         ' Doubling single quotes keeps the key a single SQL string literal.

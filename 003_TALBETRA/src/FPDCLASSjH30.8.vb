@@ -37,10 +37,9 @@ Partial Public Class FPDCLASSjH30
                 If JISYFDW2(7, w) = "NC12" And wxTgk >= g開始年度 And wxTgk <= g終了年度 Then
                     Dim wxTcd As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     Dim wxDiv As String = "00"
-                    ' Key is year, six zeros, prefecture code, insurer code as uploaded, then DIV.
-                    ' E.g. 2018, "13", "5" gives "20180000001350". The insurer code is not padded
-                    ' here, so "5" and "005" give different keys.
-                    Dim ChkKey As String = Date.Parse(wxTgk).ToString("yyyy") & "000000" & wxTcd & JISYFDW2(2, w) & Integer.Parse(wxDiv).ToString("00")
+                    ' The insurer code goes into the key as three digits, so "5" and "005" give the
+                    ' same key.
+                    Dim ChkKey As String = Date.Parse(wxTgk).ToString("yyyy") & "000000" & wxTcd & Val(JISYFDW2(2, w)).ToString("000") & Integer.Parse(wxDiv).ToString("00")
                     ' The prefecture code is placed unquoted in the condition, so it must be
                     ' numeric text. Any result other than True skips the row without an error.
                     Select Case ワーク有(JISYFDW2(2, w), "保険者マスタ", "HCD", "TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And SEL=1")

@@ -54,11 +54,10 @@ Partial Public Class FPDCLASSjH30
                     Dim W_KBN As String = g区分
 
                     '年度+月）+TCD+HCD+DIV
-                    Dim W_CHKKEY As String = Date.Parse(NENDO).ToString("yyyy") & "000000" & W_TCD & JISYFDW2(2, i) & Integer.Parse(W_DIV).ToString("00")
-                    ' The key above uses the year, then "000000", then the parameter TCD, the raw
-                    ' column 2 text and "00". For example, NENDO in 2018, TCD "13" and column 2
-                    ' "005" give "20180000001300500". Column 2 goes in unpadded, so "5" and "005"
-                    ' produce different keys.
+                    Dim W_CHKKEY As String = Date.Parse(NENDO).ToString("yyyy") & "000000" & W_TCD & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(W_DIV).ToString("00")
+                    ' The key above uses the year, then "000000", then the parameter TCD, column 2
+                    ' as three digits and "00". For example, NENDO in 2018, TCD "13" and column 2
+                    ' "005" give "20180000001300500", and "5" gives the same key.
                     If ワーク有(JISYFDW2(2, i), "保険者マスタ", "HCD", "SEL=1") = True Then
 
                         ' The indexes used below need REC=02 to return at least 38 values and

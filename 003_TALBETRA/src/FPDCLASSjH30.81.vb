@@ -51,7 +51,7 @@ Partial Public Class FPDCLASSjH30
                         REC1 = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                         REC2 = CStr(k)
                         NO = g区分
-                        チェックキー = DateTime.Parse(yukou).ToString("yyyy") & "000000" & REC1 & JISYFDW2(2, i) & Integer.Parse(REC2).ToString("00")
+                        チェックキー = DateTime.Parse(yukou).ToString("yyyy") & "000000" & REC1 & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(REC2).ToString("00")
 
                         If ワーク有(JISYFDW2(2, i), "保険者マスタ", "HCD", "SEL=1") = True Then
                             '提出レコード取得

@@ -57,12 +57,10 @@ Partial Public Class FPDCLASSjH30
                         Dim work都道府県番号 As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                         Dim work各事業 As String = g各事業
                         Dim work区分 As String = g区分
-                        ' The key is four-digit year, six zeros, prefecture text as passed,
-                        ' insurer text and two-digit category. With prefecture 13, insurer 001 and
-                        ' category 16 the part after the year is 0000001300116. The prefecture is
-                        ' not padded here, so callers must pass it in one consistent form or the
-                        ' UPDATE will miss existing rows.
-                        Dim workCHKKEY As String = Date.Parse(ff0001).ToString("yyyy") & "000000" & work都道府県番号 & JISYFDW2(2, i) & Integer.Parse(work各事業).ToString("00")
+                        ' With prefecture 13, insurer 001 and category 16 the part after the year is
+                        ' 0000001300116. The insurer code goes into the key as three digits, so "5"
+                        ' and "005" give the same key.
+                        Dim workCHKKEY As String = Date.Parse(ff0001).ToString("yyyy") & "000000" & work都道府県番号 & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(work各事業).ToString("00")
 
                         ' Rows are written only when ワーク有 returns True for this insurer code
                         ' against 保険者マスタ.

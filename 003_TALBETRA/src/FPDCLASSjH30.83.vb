@@ -26,7 +26,7 @@ Partial Public Class FPDCLASSjH30
                         Dim TOKUBETU_CODE As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                         Dim BUTUCODE2 As String = ButuCode
                         Dim KBN1 As String = g区分
-                        Dim CHKKEY As String = System.DateTime.Parse(NENDO01).ToString("yyyy") & "000000" & TOKUBETU_CODE & JISYFDW2(2, iX) & Integer.Parse(BUTUCODE2).ToString("00")
+                        Dim CHKKEY As String = System.DateTime.Parse(NENDO01).ToString("yyyy") & "000000" & TOKUBETU_CODE & Val(JISYFDW2(2, iX)).ToString("000") & Integer.Parse(BUTUCODE2).ToString("00")
 
                         If ワーク有(JISYFDW2(2, iX), "保険者マスタ", "HCD", "SEL=1") Then
                             Dim JISYFDW1 As String()

@@ -47,7 +47,7 @@ Partial Public Class FPDCLASSjH30
                     tdfk = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     hknjanum = "00"
                     d = g区分
-                    key = Date.Parse(年度).ToString("yyyy") & "000000" & tdfk & JISYFDW2(2, i) & Integer.Parse(hknjanum).ToString("00")
+                    key = Date.Parse(年度).ToString("yyyy") & "000000" & tdfk & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(hknjanum).ToString("00")
 
                     '2018/04/24　保険者番号を保険者マスタから取得
                     If ワーク有(JISYFDW2(2, i), "保険者マスタ", "HCD", "SEL=1") = True Then

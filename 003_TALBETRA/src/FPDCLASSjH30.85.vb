@@ -50,13 +50,10 @@ Partial Public Class FPDCLASSjH30
                     Dim Itcd As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     Dim Idiv As String = "00"
                     Dim Ikbn As String = g区分
-                    ' CHKKEY joins the year, six zeros, the prefecture number as passed, the
-                    ' insurer code as read, and DIV. With year 2018, prefecture "13" and insurer
-                    ' "001" it is "20180000001300100". The year comes from parsing NENDO back in
-                    ' the same culture. The key uses the raw texts, unlike the TCD and HCD
-                    ' columns. A change of padding in the input therefore gives a different key,
-                    ' and the row is inserted instead of updated.
-                    Dim Ikey As String = Date.Parse(NENDO).ToString("yyyy") & "000000" & Itcd & JISYFDW2(2, I) & Integer.Parse(Idiv).ToString("00")
+                    ' With year 2018, prefecture "13" and insurer "001" it is "20180000001300100".
+                    ' The year comes from parsing NENDO back in the same culture. The insurer code
+                    ' goes into the key as three digits, so "5" and "005" give the same key.
+                    Dim Ikey As String = Date.Parse(NENDO).ToString("yyyy") & "000000" & Itcd & Val(JISYFDW2(2, I)).ToString("000") & Integer.Parse(Idiv).ToString("00")
 
                     ' Only insurers that this check finds in 保険者マスタ with SEL=1 are written. Others
                     ' are skipped without error.

@@ -43,7 +43,7 @@ Partial Public Class FPDCLASSjH30
                         Dim DIVs As String = DIV
                         Dim KBN As String = g区分
 
-                        Dim KEY As String = DateTime.Parse(LDATE).ToString("yyyy") & "000000" & TCD & JISYFDW2(2, i) & Integer.Parse(DIVs).ToString("00")
+                        Dim KEY As String = DateTime.Parse(LDATE).ToString("yyyy") & "000000" & TCD & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(DIVs).ToString("00")
 
                         If ワーク有(JISYFDW2(2, i), "保険者マスタ", "HCD", "SEL=1") Then
 

@@ -63,7 +63,7 @@ Partial Public Class FPDCLASSjH30
                         ' This key, together with 区分, identifies one record. For example, year
                         ' 2018, prefecture "26", HCD "123" and division 16 give "2018" & "000000"
                         ' & "26" & "123" & "16" = "20180000002612316".
-                        Dim to社会福祉法人ｺｰﾄﾞ As String = Date.Parse(年度).ToString("yyyy") & "000000" & to都道府県番号 & JISYFDW2(2, sno) & Integer.Parse(toDIV).ToString("00")
+                        Dim to社会福祉法人ｺｰﾄﾞ As String = Date.Parse(年度).ToString("yyyy") & "000000" & to都道府県番号 & Val(JISYFDW2(2, sno)).ToString("000") & Integer.Parse(toDIV).ToString("00")
 
                         'チェック用社会福祉法人が登録されているか
                         If ワーク有(JISYFDW2(2, sno), "保険者マスタ", "HCD", "SEL=1") = True Then

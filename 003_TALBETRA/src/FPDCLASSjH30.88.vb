@@ -43,11 +43,9 @@ Partial Public Class FPDCLASSjH30
                         ' times, once per category.
                         Dim d As String = DIV
                         Dim w区分 As String = g区分
-                        ' The key is year, six zeros, prefecture, column 2 as read, and the
-                        ' two-digit DIV. For example, 2030, prefecture "13", insurer "5" and DIV
-                        ' 46 give "203000000013546". Column 2 enters the key unpadded, while HCD
-                        ' is written padded to three digits.
-                        Dim wCHKKEY As String = DateTime.Parse(wNENDO).ToString("yyyy") & "000000" & wﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & JISYFDW2(2, Y) & Int32.Parse(d).ToString("00")
+                        ' The insurer code goes into the key as three digits, so "5" and "005" give
+                        ' the same key.
+                        Dim wCHKKEY As String = DateTime.Parse(wNENDO).ToString("yyyy") & "000000" & wﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & Val(JISYFDW2(2, Y)).ToString("000") & Int32.Parse(d).ToString("00")
                         Dim w事業名 As String
                         '
                         '保険者マスタに存在チェック

@@ -30,13 +30,12 @@ Partial Public Class FPDCLASSjH30
                     Dim s国保連_TCD As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     Dim s国保連_DIV As String = "00"     '年次月次区分=全て00
                     Dim s国保連_KBN As String = g区分    '様式
-                    ' Example for year 2018: "2018" & "000000" & the prefecture text & the raw HCD
-                    ' text & "00". Because the key uses the HCD text unformatted, it can differ
-                    ' from the HCD column, which is written through Val with "000".
+                    ' Example for year 2018: "2018" & "000000" & the prefecture text & the HCD as
+                    ' three digits & "00", the same form as the HCD column.
                     Dim s国保連_CHKKEY As String = Date.Parse(wNENDO).ToString("yyyy") &       '0-3  年度(年:実西暦)
                                  "000000" &                                                    '4-9  適用月
                                  s国保連_TCD &                                                 '10-20  都道府県番号
-                                 JISYFDW2(2, i) &                                              '22-29  保険者番号
+                                 Val(JISYFDW2(2, i)).ToString("000") &                         '22-29  保険者番号
                                  Integer.Parse(s国保連_DIV).ToString("00")                     '30-31  識別コード
 
                     If ワーク有(JISYFDW2(2, i), "保険者マスタ", "HCD", "SEL=1") Then

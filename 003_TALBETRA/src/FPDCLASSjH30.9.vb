@@ -60,12 +60,10 @@ Partial Public Class FPDCLASSjH30
                     sTCD = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     sHCD = "00"
 
-                    ' CHKKEY is the row key for both update and insert. It is the four-digit year,
-                    ' "000000", the prefecture argument, the insurer code exactly as held in
-                    ' column 2, and "00". Example: year 2018, prefecture "13", insurer "001" gives
-                    ' "20180000001300100". The insurer code is not padded here, unlike HCD, so "1"
-                    ' and "001" give different keys.
-                    sCHKKEY = DateTime.Parse(sNENDOYMD).ToString("yyyy") & "000000" & sTCD & JISYFDW2(2, i) & Integer.Parse(sHCD).ToString("00")
+                    ' CHKKEY is the row key for both update and insert. Example: year 2018,
+                    ' prefecture "13", insurer "001" gives "20180000001300100". The insurer code
+                    ' goes into the key as three digits, so "5" and "005" give the same key.
+                    sCHKKEY = DateTime.Parse(sNENDOYMD).ToString("yyyy") & "000000" & sTCD & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(sHCD).ToString("00")
 
                     ' An insurer is written only when it is found in 保険者マスタ for this prefecture
                     ' with SEL=1. Other insurers' rows are passed over without error and without

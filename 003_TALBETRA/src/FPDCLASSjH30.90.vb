@@ -61,7 +61,7 @@ Partial Public Class FPDCLASSjH30
 
                         inpTCD = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                         inpDIV = CStr(indexa)
-                        inpkey = DateTime.Parse(Jij).ToString("yyyy") & "000000" & inpTCD & JISYFDW2(2, indexb) & Integer.Parse(inpDIV).ToString("00")
+                        inpkey = DateTime.Parse(Jij).ToString("yyyy") & "000000" & inpTCD & Val(JISYFDW2(2, indexb)).ToString("000") & Integer.Parse(inpDIV).ToString("00")
 
                         If ワーク有(JISYFDW2(2, indexb), "保険者マスタ", "HCD", "SEL=1") Then
 

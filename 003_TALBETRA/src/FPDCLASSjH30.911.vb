@@ -128,11 +128,9 @@ Partial Public Class FPDCLASSjH30
                    nendo <= g終了年度 Then
                     Dim tcd As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     Dim div As String = "00"
-                    ' The key is the four-digit year, six zeros, the prefecture text, the insurer
-                    ' code as given, and "00". For example, 2018, "13" and "005" give
-                    ' "20180000001300500". The insurer code is not padded here, so "5" and "005"
-                    ' produce different keys for the same insurer.
-                    Dim chkkey As String = Date.Parse(nendo).ToString("yyyy") & "000000" & tcd & JISYFDW2(2, I) & Integer.Parse(div).ToString("00")
+                    ' For example, 2018, "13" and "005" give "20180000001300500". The insurer code
+                    ' goes into the key as three digits, so "5" and "005" give the same key.
+                    Dim chkkey As String = Date.Parse(nendo).ToString("yyyy") & "000000" & tcd & Val(JISYFDW2(2, I)).ToString("000") & Integer.Parse(div).ToString("00")
                     ' The master check filters on the prefecture argument with SEL=1, not on the
                     ' prefecture stored in the row. Rows for insurers outside that selection are
                     ' skipped without notice.

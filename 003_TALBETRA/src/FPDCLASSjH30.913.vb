@@ -83,12 +83,12 @@ Partial Public Class FPDCLASSjH30
                     Dim wTCD As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     ' DIV is stored as 1. It enters CHKKEY as the two-digit "01".
                     Dim wDIV As String = 1
-                    ' Example: year 2017, prefecture "13" and HCD "001" give "2017" & "000000"
-                    ' & "13" & "001" & "01", which is "20170000001300101". Both the prefecture
-                    ' and HCD enter the key as text, unpadded. Their width must stay the same
-                    ' between imports, or an earlier row will not be matched and a second row
-                    ' is inserted.
-                    Dim wCHKKEY As String = Date.Parse(wNENDO).ToString("yyyy") & "000000" & wTCD & JISYFDW2(2, I) & Integer.Parse(wDIV).ToString("00")
+                    ' Example: year 2017, prefecture "13" and HCD "001" give "2017" & "000000" &
+                    ' "13" & "001" & "01", which is "20170000001300101". The prefecture text must
+                    ' keep its width between imports, or an earlier row will not be matched and a
+                    ' second row is inserted. The insurer code goes into the key as three digits, so
+                    ' "5" and "005" give the same key.
+                    Dim wCHKKEY As String = Date.Parse(wNENDO).ToString("yyyy") & "000000" & wTCD & Val(JISYFDW2(2, I)).ToString("000") & Integer.Parse(wDIV).ToString("00")
 
                     ' The record is written only when its HCD passes the 保険者マスタ check for this
                     ' prefecture with SEL=1. Other insurers are skipped without error.

@@ -57,12 +57,10 @@ Partial Public Class FPDCLASSjH30
                     vTCD = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     ' Held as the String "3". It is written as DIV 3 and as "03" in the key.
                     vSEL = 3 ''被保険者数
-                    ' The key is year, six zeros, prefecture, insurer code as given in field 2,
-                    ' and DIV as two digits. For year 2018, prefecture "13" and insurer "001" it
-                    ' is "2018" & "000000" & "13" & "001" & "03" = "20180000001300103". The
-                    ' insurer part is not zero-padded here, unlike the HCD column, so the same
-                    ' code must always arrive with the same width.
-                    vCHKKEY = DateTime.Parse(vNENDO).ToString("yyyy") & "000000" & vTCD & JISYFDW2(2, idw) & Integer.Parse(vSEL).ToString("00")
+                    ' For year 2018, prefecture "13" and insurer "001" it is "2018" & "000000" &
+                    ' "13" & "001" & "03" = "20180000001300103". The insurer code goes into the key
+                    ' as three digits, so "5" and "005" give the same key.
+                    vCHKKEY = DateTime.Parse(vNENDO).ToString("yyyy") & "000000" & vTCD & Val(JISYFDW2(2, idw)).ToString("000") & Integer.Parse(vSEL).ToString("00")
 
                     '保険者コードリスト
                     If ワーク有(JISYFDW2(2, idw), "保険者マスタ", "HCD", "TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & "  And  SEL=1") Then

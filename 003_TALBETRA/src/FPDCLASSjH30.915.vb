@@ -53,12 +53,11 @@ Partial Public Class FPDCLASSjH30
                     wHCD = "00"
 
                     Dim wKEY As String
-                    ' The key is the four-digit year, six zeros, the prefecture number, the
-                    ' insurer code as given in column 2, and the two-digit division. For 2018,
-                    ' prefecture "13" and insurer "001" it is "20180000001300100". DateTime.Parse
-                    ' reads back the culture text from above, so both steps must run under the
-                    ' same culture.
-                    wKEY = System.DateTime.Parse(WDATETIME).ToString("yyyy") & "000000" & wTCD & JISYFDW2(2, i) & Integer.Parse(wHCD).ToString("00")
+                    ' For 2018, prefecture "13" and insurer "001" it is "20180000001300100".
+                    ' DateTime.Parse reads back the culture text from above, so both steps must run
+                    ' under the same culture. The insurer code goes into the key as three digits, so
+                    ' "5" and "005" give the same key.
+                    wKEY = System.DateTime.Parse(WDATETIME).ToString("yyyy") & "000000" & wTCD & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(wHCD).ToString("00")
                     ' A row is written only when this check passes for 保険者マスタ with TCD equal to
                     ' this prefecture and SEL=1. Rows that fail it are skipped without any
                     ' message.

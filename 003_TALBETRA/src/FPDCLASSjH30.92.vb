@@ -61,14 +61,13 @@ Partial Public Class FPDCLASSjH30
                     If JISYFDW2(7, i) = "Y07011F" And (JISYFDW2(3, i) = "07") And (wNENDO4 >= g開始年度 And wNENDO4 <= g終了年度) Then
 
                         wTCD = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
-                        ' The key below is the year, six zeros, the prefecture code and HCD as
-                        ' given, then DIV as two digits. For example, 2030, "13", "101" and 31
-                        ' give "20300000001310131". TCD and HCD enter the key unpadded, unlike the
-                        ' padded TCD and HCD columns. Existing rows are found only through this
-                        ' exact text.
+                        ' The key below is the year, six zeros, the prefecture code as given, HCD
+                        ' as three digits, then DIV as two digits. For example, 2030, "13", "101"
+                        ' and 31 give "20300000001310131". TCD enters the key unpadded, unlike the
+                        ' padded TCD column. Existing rows are found only through this exact text.
                         wDIV = DIV
                         'JIS介護状況のＫｅｙ
-                        wCHKKEY = Date.Parse(wNENDO4).ToString("yyyy") & "000000" & wTCD & JISYFDW2(2, i) & Integer.Parse(wDIV).ToString("00")
+                        wCHKKEY = Date.Parse(wNENDO4).ToString("yyyy") & "000000" & wTCD & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(wDIV).ToString("00")
 
                         ' Only insurer codes that pass the ワーク有 check against 保険者マスタ with SEL=1
                         ' are written. Any other code is skipped for every division.

@@ -46,7 +46,7 @@ Partial Public Class FPDCLASSjH30
                         ' below, and it is written into the key and the DIV column.
                         Dim div As String = index
                         '2018/01/30
-                        Dim strKEY As String = Date.Parse(strNENDO).ToString("yyyy") & "000000" & minTCD & JISYFDW2(2, intRecCnt) & Integer.Parse(div).ToString("00")
+                        Dim strKEY As String = Date.Parse(strNENDO).ToString("yyyy") & "000000" & minTCD & Val(JISYFDW2(2, intRecCnt)).ToString("000") & Integer.Parse(div).ToString("00")
                         ' Insurers are skipped unless the insurer master has them with SEL=1.
                         If ワーク有(JISYFDW2(2, intRecCnt), "保険者マスタ", "HCD", "SEL=1") Then
                             ' Rows 8 to 87 of the type 10 record, so tmpKSZER(i) is row 8+i.

@@ -44,10 +44,10 @@ Partial Public Class FPDCLASSjH30
 
                     Dim STCD As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     Dim STKO As String = "00"
-                    ' Example: year 2018, prefecture "13", column 2 "001" gives
-                    ' "20180000001300100". Column 2 goes in as stored, without padding, so the key
-                    ' only matches rows written with the same insurer code text.
-                    Dim ROWRECCHKKEY As String = Date.Parse(対象年度).ToString("yyyy") & "000000" & STCD & JISYFDW2(2, cnt) & Integer.Parse(STKO).ToString("00")
+                    ' Example: year 2018, prefecture "13", column 2 "001" gives "20180000001300100".
+                    ' The insurer code goes into the key as three digits, so "5" and "005" give the
+                    ' same key.
+                    Dim ROWRECCHKKEY As String = Date.Parse(対象年度).ToString("yyyy") & "000000" & STCD & Val(JISYFDW2(2, cnt)).ToString("000") & Integer.Parse(STKO).ToString("00")
                     ' The key is placed inside quoted SQL literals, so single quotes are doubled.
                     Dim chkKeyLiteral As String = ROWRECCHKKEY.Replace("'", "''")
                     ' Val drops leading zeros, so "01" is written as the number 1.

@@ -51,7 +51,7 @@ Partial Public Class FPDCLASSjH30
                         '該当事業所区分
                         w事業所区分 = I
                         'チェックキー(和暦年度＋年月日＋都道府県コード＋実施主体番号（市町村番号）＋区分番号）
-                        Dim w実施機関名 As String = DateTime.Parse(w年度).ToString("yyyy") & "000000" & w市町村NO & JISYFDW2(2, W1) & Integer.Parse(w事業所区分).ToString("00")
+                        Dim w実施機関名 As String = DateTime.Parse(w年度).ToString("yyyy") & "000000" & w市町村NO & Val(JISYFDW2(2, W1)).ToString("000") & Integer.Parse(w事業所区分).ToString("00")
                         ' Rows are written only when ワーク有 finds this record's HCD in 保険者マスタ under
                         ' SEL=1. Other insurers' records are skipped for every category.
                         If ワーク有(JISYFDW2(2, W1), "保険者マスタ", "HCD", "SEL=1") Then
@@ -150,14 +150,14 @@ Partial Public Class FPDCLASSjH30
 
                             ' The UPDATE matches on CHKKEY alone, so CHKKEY decides whether a
                             ' rerun overwrites a row or adds one. The key is the year, then
-                            ' "000000", then TCD, then the raw HCD, then DIV as two digits. For
-                            ' example, 2018, TCD 13, HCD 101 and DIV 16 give "20180000001310116".
-                            ' The raw HCD is not padded, unlike the HCD column, so "1" and "001"
-                            ' make different keys. A result of 0 or less is taken to mean that no
-                            ' row exists, and the INSERT follows. Its column list and value list
-                            ' must stay in the same order. The values must also match the SET
-                            ' clause: TUKI null, SEL 0, CDATE today, and J0017 as the raw figure
-                            ' divided by 100000 (12345678 becomes 123.45678).
+                            ' "000000", then TCD, then HCD as three digits, then DIV as two
+                            ' digits. For example, 2018, TCD 13, HCD 101 and DIV 16 give
+                            ' "20180000001310116". "1" and "001" make the same key. A result of 0
+                            ' or less is taken to mean that no row exists, and the INSERT
+                            ' follows. Its column list and value list must stay in the same
+                            ' order. The values must also match the SET clause: TUKI null, SEL 0,
+                            ' CDATE today, and J0017 as the raw figure divided by 100000
+                            ' (12345678 becomes 123.45678).
                             If CInt(dbj.ExecuteSql5(ﾜｰｸSQL)) <= 0 Then
                                 ﾜｰｸSQL = ""
                                 ﾜｰｸSQL = ﾜｰｸSQL & "Insert Into JISY08F121Z"

@@ -33,11 +33,11 @@ Partial Public Class FPDCLASSjH30
                         Dim wTCD As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                         Dim wHCD As String = wTime
                         ' The key is the four-digit year, six zeros, the prefecture parameter as
-                        ' passed, the insurer cell and the slot in two digits. For example, 2018,
-                        ' "13", "101" and slot 46 give "20180000001310146". The UPDATE matches
-                        ' only on this key, so any change to its layout stops existing records
-                        ' from matching and causes new rows to be inserted.
-                        Dim CHKKEY As String = DateTime.Parse(g年度).ToString("yyyy") & "000000" & wTCD & JISYFDW2(2, i) & Integer.Parse(wHCD).ToString("00")
+                        ' passed, the insurer cell as three digits and the slot in two digits.
+                        ' For example, 2018, "13", "101" and slot 46 give "20180000001310146".
+                        ' The UPDATE matches only on this key, so any change to its layout stops
+                        ' existing records from matching and causes new rows to be inserted.
+                        Dim CHKKEY As String = DateTime.Parse(g年度).ToString("yyyy") & "000000" & wTCD & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(wHCD).ToString("00")
                         ' A row is written only when its insurer passes the ワーク有 check against
                         ' 保険者マスタ with SEL=1.
                         If ワーク有(JISYFDW2(2, i), "保険者マスタ", "HCD", "SEL=1") Then
@@ -60,7 +60,7 @@ Partial Public Class FPDCLASSjH30
                             strSQL &= "NENDO = '" & g年度 & "'"
                             strSQL &= ",TUKI = null"
                             ' TCD and HCD are written as unquoted numbers. HCD "7" is formatted as
-                            ' "007" and goes into the SQL as 007, while CHKKEY keeps the raw text.
+                            ' "007" and goes into the SQL as 007, as in CHKKEY.
                             strSQL &= ",TCD = " & Val(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ)
                             strSQL &= ",HCD = " & (Val(JISYFDW2(2, i))).ToString("000")
                             strSQL &= ",DIV = " & wTime

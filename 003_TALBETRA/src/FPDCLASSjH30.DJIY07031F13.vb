@@ -31,7 +31,7 @@ Partial Public Class FPDCLASSjH30
 
                 Dim 列 As New List(Of String) From {"CHKKEY", "NENDO", "TCD", "HCD", "DIV", "J0151"}
                 Dim 値 As New List(Of Object) From {
-                    年度.ToString("yyyy") & "000000" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & JISYFDW2(2, J) & "00",
+                    年度.ToString("yyyy") & "000000" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & Val(JISYFDW2(2, J)).ToString("000") & "00",
                     年度, CInt(Val(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ)), CInt(Val(JISYFDW2(2, J))), 0, FD読込値(JISYFDW2(78, J), 100000000D)}
 
                 'REC 02,04 → J15xx,J25xx（20 から 8 項目）、REC 06,08 → J35xx,J45xx（18 から 7 項目、06 なし）

@@ -114,7 +114,7 @@ Partial Public Class FPDCLASSjH30
                     Dim 列 As New List(Of String) From {"CHKKEY", "NENDO", "TCD", "HCD", "DIV", "J0001", "J0002", "J0003", "J0004", "J0010",
                                                      "J0011", "J0012", "J0013", "J0014", "J0015", "J0016", "J0017", "J0018", "J0019", "SEL", "CDATE"}
                     Dim 値 As New List(Of Object) From {
-                        年度.ToString("yyyy") & "000000" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & JISYFDW2(2, i) & d.ToString("00"),
+                        年度.ToString("yyyy") & "000000" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & Val(JISYFDW2(2, i)).ToString("000") & d.ToString("00"),
                         年度, CInt(Val(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ)), CInt(Val(JISYFDW2(2, i))), d,
                         事業CD.Trim, Mid(事業CD, 1, 2).Trim, Mid(事業CD, 3, 2).Trim, Mid(事業CD, 5, 2).Trim,
                         If(事業CD.Trim <> "", 附表事業名取得(年度, 事業CD.Trim), "")}

@@ -184,12 +184,11 @@ Partial Public Class FPDCLASSjH30
                 If a年月 >= g開始年度 And a年月 <= g終了年度 Then
                     Dim t都道府県 As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     Dim w保険者区分 As String = "00"
-                    ' Key = 4-digit year, "000000", prefecture, insurer code as read, then "00".
-                    ' For example, 2030, "13" and "123" give "20300000001312300". The code uses
-                    ' the raw field text, not the zero-padded form written to HCD.
+                    ' For example, 2030, "13" and "123" give "20300000001312300". The insurer code
+                    ' goes into the key as three digits, so "5" and "005" give the same key.
                     Dim cCHKKEY As String = DateTime.Parse(a年月).ToString("yyyy") & "000000" &
                                                 t都道府県 &
-                                                JISK04W1(2, i) &
+                                                Val(JISK04W1(2, i)).ToString("000") &
                                                 Integer.Parse(w保険者区分).ToString("00")
 
                     ' Rows are written only when ワーク有 returns True for this insurer code against

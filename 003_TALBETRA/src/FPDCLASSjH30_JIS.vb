@@ -43,12 +43,10 @@ Partial Public Class FPDCLASSjH30
                     Dim J0004str As String
                     WHCD = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ '都道府県番号(2桁)
                     WDIV = "00"
-                    ' The key is the four-digit year, six zeros, the prefecture number, the HCD
-                    ' text as read, and "00". Prefecture "13" and HCD "123" in 2018 give
-                    ' "20180000001312300". The UPDATE matches on this key alone. The HCD column
-                    ' gets Val(...) padded to three digits, but the key keeps the raw text, so a
-                    ' code shorter than three characters gives a shorter key.
-                    strCHKKEY = Date.Parse(strYMD).ToString("yyyy") & "000000" & WHCD & JISK042W1(2, jj) & Integer.Parse(WDIV).ToString("00")
+                    ' Prefecture "13" and HCD "123" in 2018 give "20180000001312300". The UPDATE
+                    ' matches on this key alone. The insurer code goes into the key as three digits,
+                    ' so "5" and "005" give the same key.
+                    strCHKKEY = Date.Parse(strYMD).ToString("yyyy") & "000000" & WHCD & Val(JISK042W1(2, jj)).ToString("000") & Integer.Parse(WDIV).ToString("00")
                     J0004str = ワーク参照2("JISK042W1", "J0004", "NENDO=" & JISK042W1(0, jj) & _
                                                                  " AND TCD=" & JISK042W1(1, jj) & _
                                                                  " AND HCD=" & JISK042W1(2, jj) & _

@@ -45,7 +45,7 @@ Partial Public Class FPDCLASSjH30
                     Dim w区分 As String = g区分
                     ' Example: year 2030, prefecture "13", HCD "001" gives
                     ' "20300000001300100". Integer.Parse("00") always yields "00".
-                    Dim wKEY As String = Date.Parse(w年度).ToString("yyyy") & "000000" & w保険者番号 & JISYFDW2(2, i) & Integer.Parse(w事業所番号).ToString("00")
+                    Dim wKEY As String = Date.Parse(w年度).ToString("yyyy") & "000000" & w保険者番号 & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(w事業所番号).ToString("00")
 
                     ' Proceeds only when ワーク有 returns True for this HCD against 保険者マスタ with
                     ' SEL=1.

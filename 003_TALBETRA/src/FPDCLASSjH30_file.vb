@@ -132,7 +132,7 @@ Partial Public Class FPDCLASSjH30
                         '作成対象が年度の範囲内
                         dd_dantai = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                         dd_jigyosyono = CStr(intI)  '事業所指標の行数(枝番)
-                        dd_recno = Date.Parse(dd_key).ToString("yyyy") & "000000" & dd_dantai & JISYFDW2(2, intI2) & Integer.Parse(dd_jigyosyono).ToString("00")
+                        dd_recno = Date.Parse(dd_key).ToString("yyyy") & "000000" & dd_dantai & Val(JISYFDW2(2, intI2)).ToString("000") & Integer.Parse(dd_jigyosyono).ToString("00")
 
                         '保険者マスタにデータがなければ読み込まない
                         If ワーク有(JISYFDW2(2, intI2), "保険者マスタ", "HCD", "SEL=1") = True Then
@@ -171,8 +171,8 @@ Partial Public Class FPDCLASSjH30
                             ' non-numeric prefecture number throws and ends the run. CHKKEY keeps
                             ' the value as passed.
                             sql = sql & ",TCD = " & Integer.Parse(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ).ToString()                  'TCD      都道府県コード
-                            ' HCD is padded to three digits, so "7" is written as 007, while
-                            ' CHKKEY uses the column text unchanged.
+                            ' HCD is padded to three digits, so "7" is written as 007, as in
+                            ' CHKKEY.
                             sql = sql & ",HCD = " & Val(JISYFDW2(2, intI2)).ToString("000")                     'HCD      保険者コード
                             sql = sql & ",DIV = " & CStr(intI)                                                  'DIV      '年度行数
                             sql = sql & ",CHKKEY = '" & SqlText(dd_recno) & "'"                                 'CHKKEY   ｷｰ

@@ -50,7 +50,7 @@ Partial Public Class FPDCLASSjH30
                     wDiv = "1"
                     chkKey = Date.Parse(w年度).ToString("yyyy") & "000000" &
                              w助成認定番号 &
-                             JISYFDW2(2, i) &
+                             Val(JISYFDW2(2, i)).ToString("000") &
                              Integer.Parse(wDiv).ToString("00")
 
                     w助成決定日付Ｐ = If(Len(JISYFDW2(9, i)) >= 6, JISYFDW2(9, i).Substring(0, 6), "")

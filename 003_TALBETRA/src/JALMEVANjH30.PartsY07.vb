@@ -38,7 +38,7 @@ Partial Public Class FPDCLASSjH30
                     ' For example, year 2018, prefecture "13" and insurer "001" give
                     ' "20180000001300100". The prefecture part comes from the parameter, not from
                     ' row 1 of the record.
-                    div = DateTime.Parse(dtymd).ToString("yyyy") & "000000" & tcd & JISYFDW2(2, inx) & Integer.Parse(hcd).ToString("00")
+                    div = DateTime.Parse(dtymd).ToString("yyyy") & "000000" & tcd & Val(JISYFDW2(2, inx)).ToString("000") & Integer.Parse(hcd).ToString("00")
                     ' Only insurers that appear in 保険者マスタ with SEL=1 are written.
                     If ワーク有(JISYFDW2(2, inx), "保険者マスタ", "HCD", "SEL=1") Then
 

@@ -53,12 +53,10 @@ Partial Public Class FPDCLASSjH30
                     ' データ区分 holds the String "1". It is written as 1 to DIV and as "01" inside the
                     ' check key.
                     Dim データ区分 As String = 1
-                    ' The check key joins the four-digit year, six zeros, the prefecture number as
-                    ' passed, field 2, and the two-digit data kind. For year 2018, prefecture "13"
-                    ' and field 2 "005" it is "2018000000" & "13" & "005" & "01". A prefecture
-                    ' passed as "013" instead of "13" gives a different key, though TCD is the
-                    ' same number.
-                    Dim chkkey As String = DateTime.Parse(全角日付).ToString("yyyy") & "000000" & 都道府県番号 & JISYFDW2(2, i) & Integer.Parse(データ区分).ToString("00")
+                    ' For year 2018, prefecture "13" and field 2 "005" it is "2018000000" & "13" &
+                    ' "005" & "01". The insurer code goes into the key as three digits, so "5" and
+                    ' "005" give the same key.
+                    Dim chkkey As String = DateTime.Parse(全角日付).ToString("yyyy") & "000000" & 都道府県番号 & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(データ区分).ToString("00")
 
                     ' A record is written only when ワーク有 returns True for field 2 against 保険者マスタ,
                     ' filtered by this prefecture and SEL=1. Any other record is skipped without a
