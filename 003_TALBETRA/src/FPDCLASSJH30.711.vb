@@ -388,10 +388,9 @@ Partial Public Class FPDCLASSjH30
                     ' OUTCNT is raised before the write, so each record takes the column after the
                     ' last one already in JISYFDW.
                     OUTCNT = OUTCNT + 1
-                    ' A null figure in the DIV 19 row, or any jsi slot left Nothing, cannot go
-                    ' through the comparison and Decimal.Parse below. The call then fails through
-                    ' the Catch, and the records already added, including this half-filled one,
-                    ' stay in JISYFDW.
+                    ' A null figure in the DIV 19 row cannot go through the comparison and
+                    ' Decimal.Parse below. The call then fails through the Catch, and the records
+                    ' already added, including this half-filled one, stay in JISYFDW.
                     ReDim Preserve JISYFDW(200, OUTCNT)
 
                     '年度 2    9to10

@@ -165,8 +165,9 @@ Partial Public Class FPDCLASSjH30
                     ' One extra query runs for each outer row, while the outer reader is still
                     ' open.
                     OdbcDr1 = dbj.ExecuteSql2(SQL_1)
-                    ' S_part(0) stays Nothing when the linked query has no row or J1191 is null.
+                    ' S_part(0) keeps "0" when the linked query has no row or J1191 is null.
                     Dim S_part(1) As String
+                    S_part(0) = "0"
                     If OdbcDr1.HasRows Then
                         If Not IsDBNull(OdbcDr1("t1_J1191")) Then
                             S_part(0) = OdbcDr1("t1_J1191")

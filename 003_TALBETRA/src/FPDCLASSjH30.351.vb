@@ -129,13 +129,14 @@ Partial Public Class FPDCLASSjH30
                     t1 = dbj.ExecuteSql2(SQL)
                     WW_DIV = ""
                     Dim JIGYO(1) As String
+                    JIGYO(0) = "0"
                     If t1.HasRows = True Then
                         If IsDBNull(t1("t1_J1191")) = False Then
                             JIGYO(0) = t1("t1_J1191")
                         End If
                     End If
-                    ' WW_DIV keeps whatever JIGYO(0) holds, which is Nothing when no category row
-                    ' or a null value is found.
+                    ' WW_DIV keeps whatever JIGYO(0) holds, which is "0" when no category row or
+                    ' a null value is found.
                     WW_DIV = JIGYO(0)
 
                     OUTCNT += 1

@@ -118,6 +118,7 @@ Partial Public Class FPDCLASSjH30
                     dr12 = dbj.ExecuteSql2(strsq2)
 
                     Dim arg As String() = New String(1) {}
+                    arg(0) = "0"
 
                     If dr12.HasRows Then
                         If Not IsDBNull(dr12("t1_J2491")) Then
@@ -125,7 +126,7 @@ Partial Public Class FPDCLASSjH30
 
                         End If
                     End If
-                    ' W_J2491 stays Nothing when JISY07012 has no matching row or the column is
+                    ' W_J2491 stays "0" when JISY07012 has no matching row or the column is
                     ' DBNull.
                     Dim W_J2491 = arg(0)
 

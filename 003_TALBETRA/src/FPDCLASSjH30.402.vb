@@ -251,6 +251,9 @@ Partial Public Class FPDCLASSjH30
 
                     Jcmd2 = dbj.ExecuteSql2(JSQL2)
                     Dim i7(9) As String
+                    For k As Integer = 0 To 8
+                        i7(k) = "0"
+                    Next
                     If Jcmd2.HasRows Then
                         If IsDBNull(Jcmd2("t1_J1311")) = False Then i7(0) = Jcmd2("t1_J1311")
                         If IsDBNull(Jcmd2("t1_J1501")) = False Then i7(1) = Jcmd2("t1_J1501")

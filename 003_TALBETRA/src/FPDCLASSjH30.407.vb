@@ -113,9 +113,12 @@ Partial Public Class FPDCLASSjH30
 
                     cn2 = dbj.ExecuteSql2(実行SQL2)
 
-                    ' Slots 0 to 6 hold J3501 to J3509 in select order. A slot stays Nothing when
+                    ' Slots 0 to 6 hold J3501 to J3509 in select order. A slot keeps "0" when
                     ' there is no row or the column is DBNull.
                     Dim toi(7) As String
+                    For k As Integer = 0 To 6
+                        toi(k) = "0"
+                    Next
                     If cn2.HasRows Then
                         If IsDBNull(cn2("t1_J3501")) = False Then
                             toi(0) = cn2("t1_J3501")

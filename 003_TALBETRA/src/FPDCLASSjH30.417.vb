@@ -153,15 +153,18 @@ Partial Public Class FPDCLASSjH30
 
                     '合計値保持用変数
                     Dim Fpdwork(60) As String
+                    For k As Integer = 0 To 59
+                        If k Mod 10 <> 0 Then Fpdwork(k) = "0"
+                    Next
                     ' Fpdwork is declared inside the loop, so each base row starts with empty
                     ' slots. Values never carry over from the previous insurer or year.
                     If cmd2.HasRows Then
                         'データ有り
                         If Not IsDBNull(cmd2("t1_J0001")) Then
-                            ' A DBNull column leaves its slot as Nothing. Slot layout: table tN
-                            ' fills slots (N-1)*10 to (N-1)*10+9. J0001 goes in the first slot of
-                            ' each group, and J0011 to J0019 fill the next nine. For example,
-                            ' t3_J0014 is slot 24. Slot 60 is never filled.
+                            ' A DBNull amount leaves its slot at "0". Slot layout: table tN fills
+                            ' slots (N-1)*10 to (N-1)*10+9. J0001 goes in the first slot of each
+                            ' group, and J0011 to J0019 fill the next nine. For example, t3_J0014
+                            ' is slot 24. Slot 60 is never filled.
                             Fpdwork(0) = cmd2("t1_J0001")
                         End If
 

@@ -120,9 +120,13 @@ Partial Public Class FPDCLASSjH30
                     ' block of ten from 10*(N-1): slot 0 of the block is J0001 and slots 1 to 9
                     ' are J0011 to J0019. For example, T(23) is t3.J0013.
                     Dim T(60) As String
+                    For k As Integer = 0 To 59
+                        If k Mod 10 <> 0 Then T(k) = "0"
+                    Next
                     If dbREADtr2.HasRows Then
-                        ' A NULL column is skipped, so its slot in T stays Nothing. When the join
-                        ' finds no row, all of T stays Nothing.
+                        ' A NULL column is skipped, so an amount slot in T keeps "0" and a J0001
+                        ' slot stays Nothing. When the join finds no row, every amount slot of T
+                        ' keeps "0".
                         If Not IsDBNull(dbREADtr2("t1_J0001")) Then
                             T(0) = dbREADtr2("t1_J0001")
                         End If
@@ -421,9 +425,8 @@ Partial Public Class FPDCLASSjH30
                     ' 130 for t5 and 131 to 139 for t6. Slots 7 to 46, 54 to 76 and 140 to 200 are
                     ' not set by this method.
                     JISYFDW(48, OUTCNT) = If(LenB(w_a00101_01) < 10, w_a00101_01 & New String(" ", 10 - LenB(w_a00101_01)), w_a00101_01)
-                    ' A value left as Nothing in T (a NULL column, or no joined row at all)
-                    ' reaches Decimal.Parse. That raises an exception and stops the whole run
-                    ' through the Catch below.
+                    ' An amount left at "0" in T (a NULL column, or no joined row at all) is
+                    ' written as zero.
                     JISYFDW(86, OUTCNT) = If(w_a00101_11 >= 0, "0" & System.Math.Abs(Decimal.Parse(w_a00101_11)).ToString("000000000000"), "-" & System.Math.Abs(Decimal.Parse(w_a00101_11)).ToString("000000000000"))
                     JISYFDW(87, OUTCNT) = If(w_a00101_21 >= 0, "0" & System.Math.Abs(Decimal.Parse(w_a00101_21)).ToString("000000000000"), "-" & System.Math.Abs(Decimal.Parse(w_a00101_21)).ToString("000000000000"))
                     JISYFDW(88, OUTCNT) = If(w_a00101_31 >= 0, "0" & System.Math.Abs(Decimal.Parse(w_a00101_31)).ToString("000000000000"), "-" & System.Math.Abs(Decimal.Parse(w_a00101_31)).ToString("000000000000"))

@@ -89,8 +89,8 @@ Partial Public Class FPDCLASSjH30
                     sSQL = sSQL & "SELECT t1.J0001 As t1_J0001,t1.J0011 As t1_J0011,t1.J0012 As t1_J0012,t1.J0013 As t1_J0013,t1.J0014 As t1_J0014,t1.J0015 As t1_J0015,t1.J0016 As t1_J0016,t1.J0017 As t1_J0017,t1.J0018 As t1_J0018,t1.J0019 As t1_J0019,t2.J0001 As t2_J0001,t2.J0011 As t2_J0011,t2.J0012 As t2_J0012,t2.J0013 As t2_J0013,t2.J0014 As t2_J0014,t2.J0015 As t2_J0015,t2.J0016 As t2_J0016,t2.J0017 As t2_J0017,t2.J0018 As t2_J0018,t2.J0019 As t2_J0019,t3.J0001 As t3_J0001,t3.J0011 As t3_J0011,t3.J0012 As t3_J0012,t3.J0013 As t3_J0013,t3.J0014 As t3_J0014,t3.J0015 As t3_J0015,t3.J0016 As t3_J0016,t3.J0017 As t3_J0017,t3.J0018 As t3_J0018,t3.J0019 As t3_J0019,t4.J0001 As t4_J0001,t4.J0011 As t4_J0011,t4.J0012 As t4_J0012,t4.J0013 As t4_J0013,t4.J0014 As t4_J0014,t4.J0015 As t4_J0015,t4.J0016 As t4_J0016,t4.J0017 As t4_J0017,t4.J0018 As t4_J0018,t4.J0019 As t4_J0019,t5.J0001 As t5_J0001,t5.J0011 As t5_J0011,t5.J0012 As t5_J0012,t5.J0013 As t5_J0013,t5.J0014 As t5_J0014,t5.J0015 As t5_J0015,t5.J0016 As t5_J0016,t5.J0017 As t5_J0017,t5.J0018 As t5_J0018,t5.J0019 As t5_J0019,t6.J0001 As t6_J0001,t6.J0011 As t6_J0011,t6.J0012 As t6_J0012,t6.J0013 As t6_J0013,t6.J0014 As t6_J0014,t6.J0015 As t6_J0015,t6.J0016 As t6_J0016,t6.J0017 As t6_J0017,t6.J0018 As t6_J0018,t6.J0019 As t6_J0019"
                     sSQL = sSQL & " FROM JISY08F121 As t1,JISY08F121 As t2,JISY08F121 As t3,JISY08F121 As t4,JISY08F121 As t5,JISY08F121 As t6"
                     ' This is an inner self-join on NENDO, TCD and HCD. If any one of DIV 2 to 7
-                    ' is missing for this year and insurer, no row comes back and every w有歯顎有 slot
-                    ' stays Nothing.
+                    ' is missing for this year and insurer, no row comes back and every w有歯顎有
+                    ' amount slot keeps "0".
                     sSQL = sSQL & " WHERE t1.NENDO = t2.NENDO AND t1.TCD   = t2.TCD AND t1.HCD   = t2.HCD AND t1.NENDO = t3.NENDO AND t1.TCD   = t3.TCD AND t1.HCD   = t3.HCD AND t1.NENDO = t4.NENDO AND t1.TCD   = t4.TCD AND t1.HCD   = t4.HCD AND t1.NENDO = t5.NENDO AND t1.TCD   = t5.TCD AND t1.HCD   = t5.HCD AND t1.NENDO = t6.NENDO AND t1.TCD   = t6.TCD AND t1.HCD   = t6.HCD AND " _
                         & " t1.NENDO='" & w対象年度.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & READ1("tb1_TCD") & " AND t1.HCD=" & READ1("tb1_HCD")
                     ' 01+1 through 06+1 evaluate to DIV 2 through 7, so t1 is DIV 2 and t6 is DIV
@@ -100,8 +100,11 @@ Partial Public Class FPDCLASSjH30
                     ' Index = (alias number - 1) * 10 + column position, with J0001 at 0 and J0011
                     ' to J0019 at 1 to 9. For example, t3_J0014 lands at 24. Bound 60 gives 61
                     ' slots, and index 60 is never filled. The array is declared inside the loop,
-                    ' so each source row starts from an array of Nothing.
+                    ' so each source row starts from "0" in every amount slot.
                     Dim w有歯顎有(60) As String
+                    For k0 As Integer = 0 To 59
+                        If k0 Mod 10 <> 0 Then w有歯顎有(k0) = "0"
+                    Next
                     If READ2.HasRows Then
                         If Not IsDBNull(READ2("t1_J0001")) Then w有歯顎有(0) = READ2("t1_J0001")
                         If Not IsDBNull(READ2("t1_J0011")) Then w有歯顎有(1) = READ2("t1_J0011")
@@ -170,8 +173,9 @@ Partial Public Class FPDCLASSjH30
                     sSQL = sSQL & " WHERE " _
                         & " t1.NENDO='" & w対象年度.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & READ1("tb1_TCD") & " AND t1.HCD=" & READ1("tb1_HCD")
                     READ2 = dbj.ExecuteSql2(sSQL)
-                    ' w違反拒否(0) stays Nothing when JISY08F122 has no row or J0151 is NULL.
+                    ' w違反拒否(0) keeps "0" when JISY08F122 has no row or J0151 is NULL.
                     Dim w違反拒否(1) As String
+                    w違反拒否(0) = "0"
                     If READ2.HasRows Then
                         If Not IsDBNull(READ2("t1_J0151")) Then w違反拒否(0) = READ2("t1_J0151")
                     End If

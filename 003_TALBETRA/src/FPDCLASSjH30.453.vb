@@ -107,7 +107,7 @@ Partial Public Class FPDCLASSjH30
                     ' DIV values 2 through 7 (written 01+1 to 06+1) pick the six detail rows t1 to
                     ' t6, while the outer query reads the DIV=1 row. The self-join is an inner
                     ' join on year, prefecture and insurer. If any one of the six detail rows is
-                    ' absent, the query returns no row and every KSAK1 slot stays Nothing.
+                    ' absent, the query returns no row and every KSAK1 amount slot keeps "0".
                     strSQL = strSQL & " AND t1.DIV=01+1 AND t2.DIV=02+1 AND t3.DIV=03+1 AND t4.DIV=04+1 AND t5.DIV=05+1 AND t6.DIV=06+1"
 
                     ' Each outer row runs two more queries, so one export makes 2n+1 database
@@ -115,9 +115,12 @@ Partial Public Class FPDCLASSjH30
                     rs1 = dbj.ExecuteSql2(strSQL)
                     ' KSAK1 is declared with upper bound 60, but only slots 0 to 59 are used.
                     ' Detail row k (0 to 5, for t1 to t6) fills slots k*10 to k*10+9: its J0001
-                    ' goes to slot k*10, then J0011 to J0019 follow. A DBNull column leaves its
-                    ' slot as Nothing.
+                    ' goes to slot k*10, then J0011 to J0019 follow. A DBNull amount leaves its
+                    ' slot at "0".
                     Dim KSAK1(60) As String
+                    For k0 As Integer = 0 To 59
+                        If k0 Mod 10 <> 0 Then KSAK1(k0) = "0"
+                    Next
                     If rs1.HasRows = True Then
                         If IsDBNull(rs1("t1_J0001")) = False Then KSAK1(0) = rs1("t1_J0001")
                         If IsDBNull(rs1("t1_J0011")) = False Then KSAK1(1) = rs1("t1_J0011")
@@ -182,7 +185,7 @@ Partial Public Class FPDCLASSjH30
                     End If
 
                     ' The J0151 lookup has no DIV condition and reads only the first row returned.
-                    ' When nothing is found, J0006 stays Nothing.
+                    ' When nothing is found, J0006 stays "0".
                     strSQL = ""
                     strSQL = strSQL & "SELECT t1.J0151 As t1_J0151"
                     strSQL = strSQL & " FROM JISY08F12C As t1"
@@ -190,6 +193,7 @@ Partial Public Class FPDCLASSjH30
                         & " t1.NENDO='" & 年度.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & rs("tb1_TCD") & " AND t1.HCD=" & rs("tb1_HCD")
                     rs1 = dbj.ExecuteSql2(strSQL)
                     Dim TYKENJ0151(1) As String
+                    TYKENJ0151(0) = "0"
                     If rs1.HasRows = True Then
                         If IsDBNull(rs1("t1_J0151")) = False Then TYKENJ0151(0) = rs1("t1_J0151")
                     End If

@@ -89,6 +89,9 @@ Partial Public Class FPDCLASSjH30
                     rsaM = dbj.ExecuteSql2(SQL1)
 
                     Dim R1(60) As String
+                    For k As Integer = 0 To 59
+                        If k Mod 10 <> 0 Then R1(k) = "0"
+                    Next
 
 
                     If rsaM.HasRows = True Then
@@ -173,6 +176,7 @@ Partial Public Class FPDCLASSjH30
                     rsaM = dbj.ExecuteSql2(SQL1)
 
                     Dim R2(1) As String
+                    R2(0) = "0"
 
                     If rsaM.HasRows = True Then
                         If IsDBNull(rsaM("t1_J0151")) = False Then R2(0) = rsaM("t1_J0151")

@@ -152,13 +152,16 @@ Partial Public Class FPDCLASSjH30
                     ' Each alias is pinned to one DIV. 01+1 evaluates to 2, so t1 reads DIV 2, t2
                     ' reads DIV 3, and so on up to t6 reading DIV 7. These are inner joins, so if
                     ' any one DIV row is missing for the key, no result row comes back and every
-                    ' vardata slot stays Nothing.
+                    ' vardata amount slot keeps "0".
                     stARRAYSQL = stARRAYSQL & " AND t1.DIV=01+1 AND t2.DIV=02+1 AND t3.DIV=03+1 AND t4.DIV=04+1 AND t5.DIV=05+1 AND t6.DIV=06+1"
 
                     OdbcSelect2 = dbj.ExecuteSql2(stARRAYSQL)
 
                     ' 横持ち用データ格納変数
                     Dim vardata(60) As String
+                    For k As Integer = 0 To 59
+                        If k Mod 10 <> 0 Then vardata(k) = "0"
+                    Next
                     ' データが存在していれば配列に格納
                     If OdbcSelect2.HasRows = True Then
 
@@ -245,6 +248,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' 横持ち用データ格納変数
                     Dim vardata2(1) As String
+                    vardata2(0) = "0"
                     ' データが存在していれば配列に格納
                     If OdbcSelect2.HasRows = True Then
 
@@ -253,7 +257,7 @@ Partial Public Class FPDCLASSjH30
 
                     End If
 
-                    ' Stays Nothing when JISY08KF722 has no row or J0151 is NULL.
+                    ' Stays "0" when JISY08KF722 has no row or J0151 is NULL.
                     Dim zero As String = vardata2(0)
 
                     ' The ordinal picks the column and the digit picks the DIV block. first is

@@ -105,7 +105,7 @@ Partial Public Class FPDCLASSjH30
                     wkSQL = wkSQL & "SELECT t1.J0001 As t1_J0001,t1.J0011 As t1_J0011,t1.J0012 As t1_J0012,t1.J0013 As t1_J0013,t1.J0014 As t1_J0014,t1.J0015 As t1_J0015,t1.J0017 As t1_J0017,t1.J0018 As t1_J0018,t1.J0019 As t1_J0019,t2.J0001 As t2_J0001,t2.J0011 As t2_J0011,t2.J0012 As t2_J0012,t2.J0013 As t2_J0013,t2.J0014 As t2_J0014,t2.J0015 As t2_J0015,t2.J0017 As t2_J0017,t2.J0018 As t2_J0018,t2.J0019 As t2_J0019,t3.J0001 As t3_J0001,t3.J0011 As t3_J0011,t3.J0012 As t3_J0012,t3.J0013 As t3_J0013,t3.J0014 As t3_J0014,t3.J0015 As t3_J0015,t3.J0017 As t3_J0017,t3.J0018 As t3_J0018,t3.J0019 As t3_J0019,t4.J0001 As t4_J0001,t4.J0011 As t4_J0011,t4.J0012 As t4_J0012,t4.J0013 As t4_J0013,t4.J0014 As t4_J0014,t4.J0015 As t4_J0015,t4.J0017 As t4_J0017,t4.J0018 As t4_J0018,t4.J0019 As t4_J0019,t5.J0001 As t5_J0001,t5.J0011 As t5_J0011,t5.J0012 As t5_J0012,t5.J0013 As t5_J0013,t5.J0014 As t5_J0014,t5.J0015 As t5_J0015,t5.J0017 As t5_J0017,t5.J0018 As t5_J0018,t5.J0019 As t5_J0019,t6.J0001 As t6_J0001,t6.J0011 As t6_J0011,t6.J0012 As t6_J0012,t6.J0013 As t6_J0013,t6.J0014 As t6_J0014,t6.J0015 As t6_J0015,t6.J0017 As t6_J0017,t6.J0018 As t6_J0018,t6.J0019 As t6_J0019"
                     ' Inner self-join of six rows with the same NENDO, TCD and HCD. If any one of
                     ' the six DIV values is missing for the insurer and year, the query returns no
-                    ' row and every slot in ary stays Nothing.
+                    ' row and every amount slot in ary keeps "0".
                     wkSQL = wkSQL & " FROM JISY08F221 As t1,JISY08F221 As t2,JISY08F221 As t3,JISY08F221 As t4,JISY08F221 As t5,JISY08F221 As t6"
                     wkSQL = wkSQL & " WHERE t1.NENDO = t2.NENDO AND t1.TCD   = t2.TCD AND t1.HCD   = t2.HCD AND t1.NENDO = t3.NENDO AND t1.TCD   = t3.TCD AND t1.HCD   = t3.HCD AND t1.NENDO = t4.NENDO AND t1.TCD   = t4.TCD AND t1.HCD   = t4.HCD AND t1.NENDO = t5.NENDO AND t1.TCD   = t5.TCD AND t1.HCD   = t5.HCD AND t1.NENDO = t6.NENDO AND t1.TCD   = t6.TCD AND t1.HCD   = t6.HCD AND "
                     ' In a .NET custom format, "/" is replaced by the current culture's date
@@ -118,9 +118,12 @@ Partial Public Class FPDCLASSjH30
                     rs2 = dbj.ExecuteSql2(wkSQL)
                     ' ary(54) has 55 slots, of which indices 0 to 53 are used.
                     Dim ary(54) As String
+                    For k0 As Integer = 0 To 53
+                        If k0 Mod 9 <> 0 Then ary(k0) = "0"
+                    Next
                     If rs2.HasRows Then
                         ' Slot index is (sub-record - 1) * 9 + column position. For example,
-                        ' t3_J0013 goes to 2*9 + 3 = 21. A NULL column leaves its slot as Nothing.
+                        ' t3_J0013 goes to 2*9 + 3 = 21. A NULL amount leaves its slot at "0".
                         If Not IsDBNull(rs2("t1_J0001")) Then ary(0) = rs2("t1_J0001")
                         If Not IsDBNull(rs2("t1_J0011")) Then ary(1) = rs2("t1_J0011")
                         If Not IsDBNull(rs2("t1_J0012")) Then ary(2) = rs2("t1_J0012")
@@ -286,8 +289,7 @@ Partial Public Class FPDCLASSjH30
                     ' 8*(k-1) through 92 + 8*(k-1); for example, sub-record 3 fills 101 to 108.
                     ' The DIV 38 row itself uses 47 and 77 to 84.
                     JISYFDW(48, OUTCNT) = If(LenB(wk1) < 10, wk1 & Space(10 - LenB(wk1)), wk1)
-                    ' A slot left as Nothing compares as 0 and then reaches Decimal.Parse with no
-                    ' value, which throws and ends the whole run through the Catch.
+                    ' A slot left at "0" is written as zero.
                     JISYFDW(85, OUTCNT) = If(wk7 >= 0, "0" & Math.Abs(Decimal.Parse(wk7)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(wk7)).ToString("000000000000"))
                     JISYFDW(86, OUTCNT) = If(wk13 >= 0, "0" & Math.Abs(Decimal.Parse(wk13)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(wk13)).ToString("000000000000"))
                     JISYFDW(87, OUTCNT) = If(wk19 >= 0, "0" & Math.Abs(Decimal.Parse(wk19)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(wk19)).ToString("000000000000"))

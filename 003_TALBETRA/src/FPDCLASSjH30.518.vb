@@ -135,10 +135,12 @@ STEP1_5:
 
                     '計算用初期化
                     Dim j(60) As String
+                    For k As Integer = 0 To 59
+                        If k Mod 10 <> 0 Then j(k) = "0"
+                    Next
 
-                    ' When the joined query returns nothing, every slot stays Nothing. A Nothing
-                    ' slot that reaches Decimal.Parse below throws, and that ends the whole call
-                    ' through the Catch.
+                    ' When the joined query returns nothing, every amount slot keeps "0" and is
+                    ' written as zero.
                     If dtJISY08F22F.HasRows = True Then
                         If IsDBNull(dtJISY08F22F("t1_J0001")) = False Then
                             j(0) = dtJISY08F22F("t1_J0001")

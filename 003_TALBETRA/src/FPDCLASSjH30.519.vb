@@ -131,9 +131,12 @@ Partial Public Class FPDCLASSjH30
 
                     SS02M = dbj.ExecuteSql2(SQLtxt2)
                     ' Slots 0–59 are filled ten per alias in the SELECT order J0001, J0011–J0019.
-                    ' Alias tN uses 10(N−1) to 10(N−1)+9, so t3_J0014 lands in 24. A DBNull value
-                    ' leaves its slot Nothing.
+                    ' Alias tN uses 10(N−1) to 10(N−1)+9, so t3_J0014 lands in 24. A DBNull
+                    ' amount leaves its slot at "0".
                     Dim w01(60) As String
+                    For k0 As Integer = 0 To 59
+                        If k0 Mod 10 <> 0 Then w01(k0) = "0"
+                    Next
 
                     If SS02M.HasRows Then
                         If IsDBNull(SS02M("t1_J0001")) = False Then w01(0) = SS02M("t1_J0001")                       '旧　日管協会員医療機関数　医科（病床有）[J0001]
@@ -343,9 +346,8 @@ Partial Public Class FPDCLASSjH30
                     ' 104–112, t4 113–121, t5 122–130, t6 131–139. Each source row's J0001 goes to
                     ' the padded text field 47 + k.
                     JISYFDW(48, OUTCNT) = If(LenB(w02) < 10, w02 & New String(" "c, 10 - LenB(w02)), w02)                      '旧　日管協会員医療機関数　医科（病床有）[J0001]
-                    ' A slot left Nothing, from a DBNull or from no joined row, passes the
-                    ' late-bound ">= 0" test as zero, but Decimal.Parse then throws. The call ends
-                    ' with an exception after OUTCNT was raised and the row was partly written.
+                    ' A slot left at "0", from a DBNull or from no joined row, is written as
+                    ' zero.
                     JISYFDW(86, OUTCNT) = If(w08 >= 0, "0" & Math.Abs(Decimal.Parse(w08)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(w08)).ToString("000000000000"))      '旧　日管協会員医療機関数　医科（病床無）[J0011]
                     JISYFDW(87, OUTCNT) = If(w14 >= 0, "0" & Math.Abs(Decimal.Parse(w14)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(w14)).ToString("000000000000"))      '旧　日管協会員医療機関数　歯科（病床有）[J0012]
                     JISYFDW(88, OUTCNT) = If(w20 >= 0, "0" & Math.Abs(Decimal.Parse(w20)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(w20)).ToString("000000000000"))      '旧　日管協会員医療機関数　歯科（病床無）[J0013]

@@ -77,9 +77,12 @@ Partial Public Class FPDCLASSjH30
 
                     drCount = dbj.ExecuteSql2(myCount)
 
-                    ' Slots 0 to 7 take the eight count columns. A slot stays Nothing when its
+                    ' Slots 0 to 7 take the eight count columns. A slot keeps "0" when its
                     ' column is DBNull.
                     Dim D(8) As String
+                    For k As Integer = 0 To 7
+                        D(k) = "0"
+                    Next
 
                     If drCount.HasRows = True Then
                         If IsDBNull(drCount("t1_J1501")) = False Then D(0) = drCount("t1_J1501")

@@ -229,10 +229,13 @@ Partial Public Class FPDCLASSjH30
                     Rs = dbj.ExecuteSql2(SQLSUM)
                     ' Slot index = (table number - 1) * 9 + column position, with columns in the
                     ' order J0001, J0011 to J0015, J0017 to J0019. So t3.J0012 lands in 2*9 + 2 =
-                    ' 20. A NULL column leaves its slot as Nothing rather than a number.
+                    ' 20. A NULL amount leaves its slot at "0".
                     Dim SUM(54) As String
-                    ' With no matching row, all slots stay Nothing for this insurer and year. Only
-                    ' the first row of the result is read into the slots.
+                    For k As Integer = 0 To 53
+                        If k Mod 9 <> 0 Then SUM(k) = "0"
+                    Next
+                    ' With no matching row, every amount slot keeps "0" for this insurer and year.
+                    ' Only the first row of the result is read into the slots.
                     If Rs.HasRows Then
                         If IsDBNull(Rs("t1_J0001")) = False Then SUM(0) = Rs("t1_J0001")
                         If IsDBNull(Rs("t1_J0011")) = False Then SUM(1) = Rs("t1_J0011")

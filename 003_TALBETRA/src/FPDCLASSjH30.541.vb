@@ -147,14 +147,17 @@ Partial Public Class FPDCLASSjH30
                     ' The database evaluates 01+1 through 06+1, so t1 to t6 are the DIV 2 to DIV 7
                     ' rows for the same year, prefecture and insurer, while the outer record is
                     ' DIV 1. If any one of the six rows is absent, the inner join returns no row
-                    ' and all sixty JISY entries stay Nothing.
+                    ' and every JISY amount entry keeps "0".
                     strSQL1 += " AND t1.DIV=01+1" & " AND t2.DIV=02+1" & " AND t3.DIV=03+1" & " AND t4.DIV=04+1" & " AND t5.DIV=05+1" & " AND t6.DIV=06+1"
                     rdc1 = dbj.ExecuteSql2(strSQL1)
 
                     ' Sixty values are stored in six blocks of ten. Block k (t1 = 0) starts at
                     ' 10*k and holds J0001, then J0011 to J0019, so t3_J0015 lands at 20 + 5 = 25.
-                    ' Index 60 is never filled, and a NULL column leaves its slot Nothing.
+                    ' Index 60 is never filled, and a NULL amount leaves its slot at "0".
                     Dim JISY(60) As String
+                    For k0 As Integer = 0 To 59
+                        If k0 Mod 10 <> 0 Then JISY(k0) = "0"
+                    Next
                     If rdc1.HasRows Then
                         If Not IsDBNull(rdc1("t1_J0001")) Then JISY(0) = rdc1("t1_J0001")
                         If Not IsDBNull(rdc1("t1_J0011")) Then JISY(1) = rdc1("t1_J0011")
@@ -237,11 +240,12 @@ Partial Public Class FPDCLASSjH30
                     rdc1 = dbj.ExecuteSql2(strSQL1)
 
                     Dim JISY2(1) As String
+                    JISY2(0) = "0"
                     If rdc1.HasRows Then
                         If Not IsDBNull(rdc1("t1_J0151")) Then JISY2(0) = rdc1("t1_J0151")
                     End If
 
-                    ' Only JISY2(0) is ever read; a NULL or missing J0151 leaves it Nothing.
+                    ' Only JISY2(0) is ever read; a NULL or missing J0151 leaves it at "0".
                     Dim t1_J0151 As String = JISY2(0)
                     Dim t1_J0001 As String = JISY(0)
                     Dim t2_J0001 As String = JISY(10)

@@ -91,9 +91,12 @@ Partial Public Class FPDCLASSjH30
 
                     objCMD2 = dbj.ExecuteSql2(SqlState2)
 
-                    ' Has eleven slots, 0 to 10, and only 0 to 9 are filled. A NULL column, or no
-                    ' matching row, leaves its slot as Nothing.
+                    ' Has eleven slots, 0 to 10, and only 0 to 9 are filled. A NULL amount, or no
+                    ' matching row, leaves its slot at "0".
                     Dim strArray1(10) As String
+                    For k As Integer = 0 To 9
+                        If k Mod 10 <> 0 Then strArray1(k) = "0"
+                    Next
 
                     If objCMD2.HasRows = True Then
                         If Not IsDBNull(objCMD2("t1_J0001")) Then
@@ -137,6 +140,9 @@ Partial Public Class FPDCLASSjH30
 
                     ' Has nine slots, 0 to 8. Slot 6 holds J1508 because J1507 is not selected.
                     Dim strArray2(8) As String
+                    For k As Integer = 0 To 7
+                        strArray2(k) = "0"
+                    Next
 
                     If objCMD2.HasRows = True Then
                         If Not IsDBNull(objCMD2("t1_J1501")) Then

@@ -66,6 +66,9 @@ Partial Public Class FPDCLASSjH30
                                 " AND t1.DIV=1+35"
                     mySqlDR2 = dbj.ExecuteSql2(SQL_TEXT)
                     Dim w_t1(9) As String
+                    For k As Integer = 0 To 8
+                        If k Mod 10 <> 0 Then w_t1(k) = "0"
+                    Next
                     If mySqlDR2.HasRows Then
                         If Not IsDBNull(mySqlDR2("t1_J0001")) Then w_t1(0) = mySqlDR2("t1_J0001")
                         If Not IsDBNull(mySqlDR2("t1_J0011")) Then w_t1(1) = mySqlDR2("t1_J0011")
@@ -87,6 +90,9 @@ Partial Public Class FPDCLASSjH30
                                 " AND t1.HCD=" & mySqlDR1("tb1_HCD")
                     mySqlDR2 = dbj.ExecuteSql2(SQL_TEXT)
                     Dim w_t2(7) As String
+                    For k As Integer = 0 To 6
+                        w_t2(k) = "0"
+                    Next
                     If mySqlDR2.HasRows Then
                         If Not IsDBNull(mySqlDR2("t1_J4501")) Then w_t2(0) = mySqlDR2("t1_J4501")
                         If Not IsDBNull(mySqlDR2("t1_J4502")) Then w_t2(1) = mySqlDR2("t1_J4502")

@@ -112,11 +112,13 @@ Partial Public Class FPDCLASSjH30
                     ' nine slots in the column order J0001, J0011 to J0015, J0017 to J0019, and
                     ' row k starts at 9*(k-1). For example, t3 J0001 lands in slot 18.
                     Dim JISH(54) As String
+                    For k0 As Integer = 0 To 53
+                        If k0 Mod 9 <> 0 Then JISH(k0) = "0"
+                    Next
                     If JISH2.HasRows = True Then
 
-                        ' A NULL column, or a missing sub-total row, leaves its slot as Nothing.
-                        ' Decimal.Parse on a Nothing slot below then raises an exception, and the
-                        ' Catch rethrows it, ending the whole run.
+                        ' A NULL amount, or a missing sub-total row, leaves its slot at "0",
+                        ' written as zero.
                         If IsDBNull(JISH2("t1_J0001")) = False Then JISH(0) = JISH2("t1_J0001") '１のJ0001
                         If IsDBNull(JISH2("t1_J0011")) = False Then JISH(1) = JISH2("t1_J0011") '１のJ0011
                         If IsDBNull(JISH2("t1_J0012")) = False Then JISH(2) = JISH2("t1_J0012") '１のJ0012

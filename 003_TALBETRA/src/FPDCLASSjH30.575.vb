@@ -104,8 +104,11 @@ Partial Public Class FPDCLASSjH30
 
                     '   文字列配列初期化 
                     Dim TOTAL1STR(9) As String
+                    For k As Integer = 0 To 8
+                        If k Mod 10 <> 0 Then TOTAL1STR(k) = "0"
+                    Next
 
-                    ' When no companion row comes back, the TOTAL1STR slots stay Nothing.
+                    ' When no companion row comes back, the TOTAL1STR amount slots keep "0".
                     If rs1.HasRows Then
 
                         If Not IsDBNull(rs1("t1_J0001")) Then
@@ -148,6 +151,9 @@ Partial Public Class FPDCLASSjH30
 
                     ' Eight slots are allocated but only 0 to 6 are filled.
                     Dim TOTAL3STR(7) As String
+                    For k As Integer = 0 To 6
+                        TOTAL3STR(k) = "0"
+                    Next
 
                     If rs1.HasRows Then
 

@@ -133,13 +133,16 @@ Partial Public Class FPDCLASSjH30
                             " AND t6.DIV=06+1"
 
                     ' This is an inner self-join. All six DIV rows must exist for the same
-                    ' NENDO/TCD/HCD, otherwise no row comes back and all sixty slots stay Nothing.
+                    ' NENDO/TCD/HCD, otherwise no row comes back and every amount slot keeps "0".
                     Rs2 = dbj.ExecuteSql2(SqlSc2)             'SQL文の実行
 
                     ' Slot = (n - 1) * 10 + column position, where n is the table alias number.
                     ' J0001 is position 0 and J0011 to J0019 are positions 1 to 9. For example
                     ' t4.J0017 lands in slot 37. Slot 60 is never filled.
                     Dim J0001 As String() = New String(60) {}
+                    For k As Integer = 0 To 59
+                        If k Mod 10 <> 0 Then J0001(k) = "0"
+                    Next
                     If Rs2.HasRows Then
                         If Not IsDBNull(Rs2("t1_J0001")) Then J0001(0) = Rs2("t1_J0001")
                         If Not IsDBNull(Rs2("t1_J0011")) Then J0001(1) = Rs2("t1_J0011")
@@ -216,6 +219,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' Only slot 0 is used.
                     Dim J0002 As String() = New String(1) {}
+                    J0002(0) = "0"
 
                     If Rs2.HasRows Then
                         If Not IsDBNull(Rs2("t1_J0151")) Then J0002(0) = Rs2("t1_J0151")

@@ -78,6 +78,9 @@ Partial Public Class FPDCLASSjH30
 
                     odr2 = dbj.ExecuteSql2(strSQL2)
                     Dim vf(9) As String
+                    For k As Integer = 0 To 8
+                        If k Mod 10 <> 0 Then vf(k) = "0"
+                    Next
                     If odr2.HasRows = True Then
 
                         If IsDBNull(odr2("t1_J0001")) <> True Then vf(0) = odr2("t1_J0001")
@@ -103,6 +106,9 @@ Partial Public Class FPDCLASSjH30
 
                     odr2 = dbj.ExecuteSql2(strSQL2)
                     Dim sumf(7) As String
+                    For k As Integer = 0 To 6
+                        sumf(k) = "0"
+                    Next
                     If odr2.HasRows = True Then
 
                         If IsDBNull(odr2("t1_J4501")) <> True Then sumf(0) = odr2("t1_J4501")

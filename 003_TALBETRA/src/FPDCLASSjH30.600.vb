@@ -113,9 +113,12 @@ Partial Public Class FPDCLASSjH30
                     ' slots (k-1)*10 to (k-1)*10+9, in the column order J0001, J0011 to J0019. For
                     ' example, t3_J0015 lands in DATA(25).
                     Dim DATA(60) As String
+                    For k0 As Integer = 0 To 59
+                        If k0 Mod 10 <> 0 Then DATA(k0) = "0"
+                    Next
                     If dr02.HasRows = True Then
-                        ' Each column is checked for DBNull. A null leaves its slot as Nothing
-                        ' instead of failing the conversion to String.
+                        ' Each column is checked for DBNull. A null amount leaves its slot at
+                        ' "0" instead of failing the conversion to String.
                         If Not IsDBNull(dr02("t1_J0001")) Then
                             DATA(0) = dr02("t1_J0001")
                         End If
@@ -306,9 +309,10 @@ Partial Public Class FPDCLASSjH30
                     temp = temp & " WHERE  t1.NENDO='" & DATE41.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & dr("tb1_TCD") & " AND t1.HCD=" & dr("tb1_HCD")
                     dr02 = dbj.ExecuteSql2(temp)
 
-                    ' Only slot 0 is used. It stays Nothing when there is no row or the column is
+                    ' Only slot 0 is used. It stays "0" when there is no row or the column is
                     ' null.
                     Dim DATA_J0151(1) As String
+                    DATA_J0151(0) = "0"
                     If dr02.HasRows = True Then
                         If Not IsDBNull(dr02("t1_J0151")) Then
                             DATA_J0151(0) = dr02("t1_J0151")

@@ -99,8 +99,11 @@ Partial Public Class FPDCLASSjH30
                     EDBSQL2 = EDBSQL2 & " AND t1.DIV=1+8"
 
                     EDBINF2 = dbj.ExecuteSql2(EDBSQL2)
-                    ' Entries that get no column value stay Nothing.
+                    ' Amount entries that get no column value keep "0".
                     Dim wFieldName(10) As String
+                    For k As Integer = 0 To 9
+                        If k Mod 10 <> 0 Then wFieldName(k) = "0"
+                    Next
 
                     If EDBINF2.HasRows = True Then
 
@@ -130,6 +133,9 @@ Partial Public Class FPDCLASSjH30
                     EDBINF2 = dbj.ExecuteSql2(EDBSQL2)
                     ' Only slots 0 to 7 are filled. Column J1507 is not read.
                     Dim wFieldName2(8) As String
+                    For k As Integer = 0 To 7
+                        wFieldName2(k) = "0"
+                    Next
 
                     If EDBINF2.HasRows = True Then
 

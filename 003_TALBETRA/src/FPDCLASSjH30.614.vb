@@ -100,8 +100,12 @@ Partial Public Class FPDCLASSjH30
                     wSQL2 = wSQL2 & " AND" & " t1.DIV=1+17"
 
                     RS2 = dbj.ExecuteSql2(wSQL2)
-                    ' Elements stay Nothing when there is no detail row or the column is NULL.
+                    ' Amount elements keep "0" when there is no detail row or the column is
+                    ' NULL.
                     Dim WK_治養(10) As String
+                    For k As Integer = 0 To 9
+                        If k Mod 10 <> 0 Then WK_治養(k) = "0"
+                    Next
                     If RS2.HasRows Then
                         '療養Fルーチン　Start ---------------------------------------------------
                         If Not IsDBNull(RS2("t1_J0001")) Then WK_治養(0) = RS2("t1_J0001")
@@ -132,6 +136,9 @@ Partial Public Class FPDCLASSjH30
 
                     RS2 = dbj.ExecuteSql2(wSQL2)
                     Dim WK_単突(8) As String
+                    For k As Integer = 0 To 7
+                        WK_単突(k) = "0"
+                    Next
                     If RS2.HasRows Then
                         '被保険者台帳情報　Start ---------------------------------------------------
                         If Not IsDBNull(RS2("t1_J2501")) Then WK_単突(0) = RS2("t1_J2501")
@@ -218,8 +225,6 @@ Partial Public Class FPDCLASSjH30
                     ' Same 10-wide padding as column 47, but from the detail row.
                     JISYFDW(48, OUTCNT) = If(LenB(w_J0001) < 10, w_J0001 & Space(10 - LenB(w_J0001)), w_J0001) '件数合計
 
-                    ' A value left Nothing has no number for Decimal.Parse, which raises; the
-                    ' catch then ends the whole call.
                     JISYFDW(86, OUTCNT) = If(w_J0011 >= 0, "0" & Abs(Decimal.Parse(w_J0011)).ToString("000000000000"), "-" & Abs(Decimal.Parse(w_J0011)).ToString("000000000000")) '広域分
 
                     JISYFDW(87, OUTCNT) = If(w_J0012 >= 0, "0" & Abs(Decimal.Parse(w_J0012)).ToString("000000000000"), "-" & Abs(Decimal.Parse(w_J0012)).ToString("000000000000")) '都道府県分

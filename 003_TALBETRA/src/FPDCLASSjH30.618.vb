@@ -104,9 +104,12 @@ Partial Public Class FPDCLASSjH30
                     ' second set of J00xx figures.
                     SQLt += " AND t1.DIV=1+35"
                     tdr = dbj.ExecuteSql2(SQLt)
-                    ' Only slots 0 to 8 are used. A slot stays Nothing when there is no matching
-                    ' row or the column is DBNull.
+                    ' Only slots 0 to 8 are used. An amount slot keeps "0" when there is no
+                    ' matching row or the column is DBNull.
                     Dim KJY As String() = New String(9) {}
+                    For k As Integer = 1 To 8
+                        KJY(k) = "0"
+                    Next
                     If tdr.HasRows Then
 
                         If Not IsDBNull(tdr("t1_J0001")) Then KJY(0) = tdr("t1_J0001")
@@ -131,6 +134,9 @@ Partial Public Class FPDCLASSjH30
                         " AND t1.KBN   = '" & Replace(CStr(jdr("tb1_KBN")), "'", "''") & "'"
                     tdr = dbj.ExecuteSql2(SQLt)
                     Dim MKJY As String() = New String(7) {}
+                    For k As Integer = 0 To 6
+                        MKJY(k) = "0"
+                    Next
                     If tdr.HasRows Then
 
                         If Not IsDBNull(tdr("t1_J4501")) Then MKJY(0) = tdr("t1_J4501")
@@ -204,8 +210,7 @@ Partial Public Class FPDCLASSjH30
                     ' row.
                     JISYFDW(48, OUTCNT) = If(LenB(J0001) < 10, J0001 & New String(" "c, 10 - LenB(J0001)), J0001) '保険者番号
                     ' When the DIV 36 or JISY08KF732 row is missing or a column is DBNull, the
-                    ' value is Nothing and Decimal.Parse throws. The whole call then fails, and
-                    ' rows appended before that point stay in JISYFDW.
+                    ' value is "0" and is written as zero.
                     JISYFDW(85, OUTCNT) = If(CDbl(J0011) >= 0, "0" & Math.Abs(Decimal.Parse(J0011)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(J0011)).ToString("000000000000"))
                     JISYFDW(86, OUTCNT) = If(CDbl(J0012) >= 0, "0" & Math.Abs(Decimal.Parse(J0012)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(J0012)).ToString("000000000000"))
                     JISYFDW(87, OUTCNT) = If(CDbl(J0013) >= 0, "0" & Math.Abs(Decimal.Parse(J0013)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(J0013)).ToString("000000000000"))

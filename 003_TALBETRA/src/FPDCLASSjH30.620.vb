@@ -86,8 +86,8 @@ Partial Public Class FPDCLASSjH30
                     w_STRSQL2 += "SELECT t1.J0001 As t1_J0001,t1.J0011 As t1_J0011,t1.J0012 As t1_J0012,t1.J0013 As t1_J0013,t1.J0014 As t1_J0014,t1.J0015 As t1_J0015,t1.J0016 As t1_J0016,t1.J0017 As t1_J0017,t1.J0018 As t1_J0018,t1.J0019 As t1_J0019,t2.J0001 As t2_J0001,t2.J0011 As t2_J0011,t2.J0012 As t2_J0012,t2.J0013 As t2_J0013,t2.J0014 As t2_J0014,t2.J0015 As t2_J0015,t2.J0016 As t2_J0016,t2.J0017 As t2_J0017,t2.J0018 As t2_J0018,t2.J0019 As t2_J0019,t3.J0001 As t3_J0001,t3.J0011 As t3_J0011,t3.J0012 As t3_J0012,t3.J0013 As t3_J0013,t3.J0014 As t3_J0014,t3.J0015 As t3_J0015,t3.J0016 As t3_J0016,t3.J0017 As t3_J0017,t3.J0018 As t3_J0018,t3.J0019 As t3_J0019,t4.J0001 As t4_J0001,t4.J0011 As t4_J0011,t4.J0012 As t4_J0012,t4.J0013 As t4_J0013,t4.J0014 As t4_J0014,t4.J0015 As t4_J0015,t4.J0016 As t4_J0016,t4.J0017 As t4_J0017,t4.J0018 As t4_J0018,t4.J0019 As t4_J0019,t5.J0001 As t5_J0001,t5.J0011 As t5_J0011,t5.J0012 As t5_J0012,t5.J0013 As t5_J0013,t5.J0014 As t5_J0014,t5.J0015 As t5_J0015,t5.J0016 As t5_J0016,t5.J0017 As t5_J0017,t5.J0018 As t5_J0018,t5.J0019 As t5_J0019,t6.J0001 As t6_J0001,t6.J0011 As t6_J0011,t6.J0012 As t6_J0012,t6.J0013 As t6_J0013,t6.J0014 As t6_J0014,t6.J0015 As t6_J0015,t6.J0016 As t6_J0016,t6.J0017 As t6_J0017,t6.J0018 As t6_J0018,t6.J0019 As t6_J0019"
                     w_STRSQL2 += " FROM JISY08F111 As t1,JISY08F111 As t2,JISY08F111 As t3,JISY08F111 As t4,JISY08F111 As t5,JISY08F111 As t6"
                     ' All six copies are inner-joined on year, prefecture and insurer. If any one
-                    ' of DIV 2 to 7 is missing, no row comes back and every REC_TOTAL slot stays
-                    ' Nothing. The "/" in the date format is the current culture's date separator,
+                    ' of DIV 2 to 7 is missing, no row comes back and every REC_TOTAL amount slot
+                    ' keeps "0". The "/" in the date format is the current culture's date separator,
                     ' so this literal follows the thread culture.
                     w_STRSQL2 += " WHERE t1.NENDO = t2.NENDO AND t1.TCD   = t2.TCD AND t1.HCD   = t2.HCD AND t1.NENDO = t3.NENDO AND t1.TCD   = t3.TCD AND t1.HCD   = t3.HCD AND t1.NENDO = t4.NENDO AND t1.TCD   = t4.TCD AND t1.HCD   = t4.HCD AND t1.NENDO = t5.NENDO AND t1.TCD   = t5.TCD AND t1.HCD   = t5.HCD AND t1.NENDO = t6.NENDO AND t1.TCD   = t6.TCD AND t1.HCD   = t6.HCD AND  t1.NENDO='" & w_TMP_NENDO.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & w_RD("tb1_TCD") & " AND t1.HCD=" & w_RD("tb1_HCD")
                     ' 01+1 to 06+1 evaluate to 2 to 7. So t1 to t6 are the DIV 2 to DIV 7 rows of
@@ -98,9 +98,11 @@ Partial Public Class FPDCLASSjH30
                     w_RD2 = dbj.ExecuteSql2(w_STRSQL2)
                     '
                     Dim REC_TOTAL As String() = New String(60) {}
-                    ' With no row, every slot stays Nothing. The unscaled fields below then pass
-                    ' Nothing to Decimal.Parse, which throws. So one insurer-year without a full
-                    ' set of DIV rows fails the whole call.
+                    For k0 As Integer = 0 To 59
+                        If k0 Mod 10 <> 0 Then REC_TOTAL(k0) = "0"
+                    Next
+                    ' With no row, every amount slot keeps "0", so an insurer-year without a full
+                    ' set of DIV rows writes zeros.
                     If w_RD2.HasRows = True Then
                         '
                         If IsDBNull(w_RD2("t1_J0001")) = False Then REC_TOTAL(0) = w_RD2("t1_J0001")
@@ -179,6 +181,7 @@ Partial Public Class FPDCLASSjH30
                     w_RD2 = dbj.ExecuteSql2(w_STRSQL2)
                     '
                     Dim REC_TOTAL_2(1) As String
+                    REC_TOTAL_2(0) = "0"
                     If w_RD2.HasRows = True Then
                         '
                         If IsDBNull(w_RD2("t1_J0151")) = False Then REC_TOTAL_2(0) = w_RD2("t1_J0151")
@@ -190,7 +193,7 @@ Partial Public Class FPDCLASSjH30
                     ' REC_TOTAL holds ten columns per joined table. Table tn at position p in the
                     ' order J0001, J0011 to J0019 sits at index 10*(n-1)+p, so REC_TOTAL(23) is
                     ' t3.J0013. Adding 10 to an index moves to the next DIV in the same column.
-                    ' Any slot not filled stays Nothing.
+                    ' Any amount slot not filled keeps "0".
                     Dim KK0_J0001 As String = REC_TOTAL(0)     'Ｋ０　保険者数
                     Dim KK1_J0001 As String = REC_TOTAL(10)     'Ｋ１　被保険者数（総数）
                     Dim KK1_J0011 As String = REC_TOTAL(20)     'Ｋ１　被保険者数（～39歳）

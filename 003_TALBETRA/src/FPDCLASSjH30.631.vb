@@ -113,11 +113,13 @@ Partial Public Class FPDCLASSjH30
                     ' fpdt(60) holds 61 elements, 0 to 60, and only 0 to 59 are filled. Division k
                     ' (t1 to t6) takes slots (k-1)*10 to (k-1)*10+9. The first slot is its J0001
                     ' and the next nine are J0011 to J0019, so fpdt(23) is t3_J0013. A NULL
-                    ' column, or an empty join, leaves its slot Nothing.
+                    ' amount, or an empty join, leaves its slot at "0".
                     Dim fpdt(60) As String
+                    For k0 As Integer = 0 To 59
+                        If k0 Mod 10 <> 0 Then fpdt(k0) = "0"
+                    Next
 
-                    ' If the division join returned no rows, every fpdt slot is left Nothing, and
-                    ' the values read below start from Nothing.
+                    ' If the division join returned no rows, every fpdt amount slot keeps "0".
                     If dbsyobyo2.HasRows Then
                         If Not IsDBNull(dbsyobyo2("t1_J0001")) Then
                             fpdt(0) = dbsyobyo2("t1_J0001")

@@ -76,6 +76,9 @@ Partial Public Class FPDCLASSjH30
                     MySqlDr2 = dbj.ExecuteSql2(MySqlCmd2)
 
                     Dim hdata(54) As String
+                    For k As Integer = 0 To 53
+                        If k Mod 9 <> 0 Then hdata(k) = "0"
+                    Next
                     If MySqlDr2.HasRows = True Then
                         If IsDBNull(MySqlDr2("t1_J0001")) = False Then hdata(0) = MySqlDr2("t1_J0001")
                         If IsDBNull(MySqlDr2("t1_J0011")) = False Then hdata(1) = MySqlDr2("t1_J0011")

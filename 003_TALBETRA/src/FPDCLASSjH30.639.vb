@@ -114,7 +114,7 @@ Partial Public Class FPDCLASSjH30
                                        " t1.NENDO='" & w対象年度.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & Rs("tb1_TCD") & " AND t1.HCD=" & Rs("tb1_HCD")
                     ' These DIV literals evaluate to 2 through 7, so t1 reads the DIV=2 row and t6
                     ' reads the DIV=7 row. All six rows must exist: if any one is absent the inner
-                    ' join returns nothing and all sixty crk values stay Nothing.
+                    ' join returns nothing and all crk amount values keep "0".
                     sSqlStr2 = sSqlStr2 & " AND t1.DIV=01+1 AND t2.DIV=02+1 AND t3.DIV=03+1 AND t4.DIV=04+1 AND t5.DIV=05+1 AND t6.DIV=06+1"
 
                     Rs1 = dbj.ExecuteSql2(sSqlStr2)
@@ -123,6 +123,9 @@ Partial Public Class FPDCLASSjH30
                     ' where J0001 is position 0 and J0011–J0019 are positions 1–9. For example,
                     ' t4_J0015 lands in crk(35).
                     Dim crk(60) As String
+                    For k0 As Integer = 0 To 59
+                        If k0 Mod 10 <> 0 Then crk(k0) = "0"
+                    Next
 
                     If Rs1.HasRows Then
 
@@ -203,9 +206,10 @@ Partial Public Class FPDCLASSjH30
                                        " t1.NENDO='" & w対象年度.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & Rs("tb1_TCD") & " AND t1.HCD=" & Rs("tb1_HCD")
                     Rs1 = dbj.ExecuteSql2(sSqlStr2)
 
-                    ' Of the two slots, only crl(0) is used. It stays Nothing when no JISY08F32D
-                    ' row exists or J0151 is null.
+                    ' Of the two slots, only crl(0) is used. It stays "0" when no JISY08F32D row
+                    ' exists or J0151 is null.
                     Dim crl(1) As String
+                    crl(0) = "0"
                     If Rs1.HasRows Then
                         If Not IsDBNull(Rs1("t1_J0151")) Then crl(0) = Rs1("t1_J0151")
                     End If

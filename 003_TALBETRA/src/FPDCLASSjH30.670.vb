@@ -120,9 +120,12 @@ Partial Public Class FPDCLASSjH30
                     strSQL1 += " AND t1.DIV=1+8"
 
                     dr1 = dbj.ExecuteSql2(strSQL1)
-                    ' When no DIV 9 row exists, or a column is NULL, the slot stays Nothing. It
-                    ' then reaches Decimal.Parse below and fails the whole call.
+                    ' When no DIV 9 row exists, or an amount column is NULL, the slot keeps "0"
+                    ' and is written as zero.
                     Dim sbJ(10) As String
+                    For k As Integer = 0 To 9
+                        If k Mod 10 <> 0 Then sbJ(k) = "0"
+                    Next
                     If dr1.HasRows = True Then
                         If IsDBNull(dr1("t1_J0001")) = False Then sbJ(0) = dr1("t1_J0001")
                         If IsDBNull(dr1("t1_J0011")) = False Then sbJ(1) = dr1("t1_J0011")
@@ -159,6 +162,9 @@ Partial Public Class FPDCLASSjH30
                     ' Slots are filled in select order. J1507 is not read, so slots 6 and 7 hold
                     ' J1508 and J1509.
                     Dim sbS(8) As String
+                    For k As Integer = 0 To 7
+                        sbS(k) = "0"
+                    Next
                     If dr1.HasRows = True Then
                         If IsDBNull(dr1("t1_J1501")) = False Then sbS(0) = dr1("t1_J1501")
                         If IsDBNull(dr1("t1_J1502")) = False Then sbS(1) = dr1("t1_J1502")

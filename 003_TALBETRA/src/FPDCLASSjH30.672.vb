@@ -119,8 +119,11 @@ Partial Public Class FPDCLASSjH30
 
                     ' Bounds 0 to 54 give 55 slots, of which 0 to 53 are used. A new array is made
                     ' for each row, so no values carry over from the previous record. A NULL
-                    ' column leaves its slot Nothing.
+                    ' amount leaves its slot at "0".
                     Dim MyWork(54) As String
+                    For k0 As Integer = 0 To 53
+                        If k0 Mod 9 <> 0 Then MyWork(k0) = "0"
+                    Next
 
                     If MyTbl2.HasRows = True Then
                         If IsDBNull(MyTbl2("t1_J0001")) = False Then
@@ -450,9 +453,7 @@ Partial Public Class FPDCLASSjH30
                         JISYFDW(48, OUTCNT) = (MyBUF1)
                     End If
                     If MyBUF11 >= 0 Then           '符合
-                        ' A slot left Nothing by a NULL column does not produce a zero field.
-                        ' Decimal.Parse throws on Nothing, so the run ends through the Catch
-                        ' below.
+                        ' A slot left at "0" by a NULL column produces a zero field.
                         JISYFDW(85, OUTCNT) = "0" & Abs(Decimal.Parse(MyBUF11)).ToString("000000000000")
                     Else
                         JISYFDW(85, OUTCNT) = "-" & Abs(Decimal.Parse(MyBUF11)).ToString("000000000000")

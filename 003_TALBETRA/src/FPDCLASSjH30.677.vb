@@ -65,6 +65,9 @@ Partial Public Class FPDCLASSjH30
                     Dim wW年度 As Date = CDW("tb1_NENDO")
                     '月以外
                     Dim c1 As String() = New String(60) {}
+                    For k As Integer = 0 To 59
+                        If k Mod 10 <> 0 Then c1(k) = "0"
+                    Next
 
                     wsql2 = ""
                     wsql2 &= "SELECT t1.J0001 As t1_J0001,t1.J0011 As t1_J0011,t1.J0012 As t1_J0012,t1.J0013 As t1_J0013,t1.J0014 As t1_J0014,t1.J0015 As t1_J0015,t1.J0016 As t1_J0016,t1.J0017 As t1_J0017,t1.J0018 As t1_J0018,t1.J0019 As t1_J0019,t2.J0001 As t2_J0001,t2.J0011 As t2_J0011,t2.J0012 As t2_J0012,t2.J0013 As t2_J0013,t2.J0014 As t2_J0014,t2.J0015 As t2_J0015,t2.J0016 As t2_J0016,t2.J0017 As t2_J0017,t2.J0018 As t2_J0018,t2.J0019 As t2_J0019,t3.J0001 As t3_J0001,t3.J0011 As t3_J0011,t3.J0012 As t3_J0012,t3.J0013 As t3_J0013,t3.J0014 As t3_J0014,t3.J0015 As t3_J0015,t3.J0016 As t3_J0016,t3.J0017 As t3_J0017,t3.J0018 As t3_J0018,t3.J0019 As t3_J0019,t4.J0001 As t4_J0001,t4.J0011 As t4_J0011,t4.J0012 As t4_J0012,t4.J0013 As t4_J0013,t4.J0014 As t4_J0014,t4.J0015 As t4_J0015,t4.J0016 As t4_J0016,t4.J0017 As t4_J0017,t4.J0018 As t4_J0018,t4.J0019 As t4_J0019,t5.J0001 As t5_J0001,t5.J0011 As t5_J0011,t5.J0012 As t5_J0012,t5.J0013 As t5_J0013,t5.J0014 As t5_J0014,t5.J0015 As t5_J0015,t5.J0016 As t5_J0016,t5.J0017 As t5_J0017,t5.J0018 As t5_J0018,t5.J0019 As t5_J0019,t6.J0001 As t6_J0001,t6.J0011 As t6_J0011,t6.J0012 As t6_J0012,t6.J0013 As t6_J0013,t6.J0014 As t6_J0014,t6.J0015 As t6_J0015,t6.J0016 As t6_J0016,t6.J0017 As t6_J0017,t6.J0018 As t6_J0018,t6.J0019 As t6_J0019"
@@ -77,7 +80,7 @@ Partial Public Class FPDCLASSjH30
                     ' six DIV rows exist for this NENDO, TCD and HCD.
                     wsql2 &= " AND t1.DIV=" & "01+1 AND t2.DIV=02+1 AND t3.DIV=03+1 AND t4.DIV=04+1 AND t5.DIV=05+1 AND t6.DIV=06+1"
                     CDWT = dbj.ExecuteSql2(wsql2)
-                    ' Any field that is NULL stays Nothing in c1, and every field does when the
+                    ' Any amount that is NULL stays "0" in c1, and every amount does when the
                     ' join finds no row.
                     If CDWT.HasRows Then
                         If IsDBNull(CDWT("t1_J0001")) = False Then c1(0) = CDWT("t1_J0001")
@@ -157,8 +160,9 @@ Partial Public Class FPDCLASSjH30
                     wsql2 &= " WHERE  t1.NENDO='" & wW年度.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & CDW("tb1_TCD") & " AND t1.HCD=" & CDW("tb1_HCD")
                     CDWT = dbj.ExecuteSql2(wsql2)
                     ' Only c7(0) is used. If there is no JISY08F42 row or J0151 is NULL, it stays
-                    ' Nothing and is still passed to slot 140.
+                    ' "0" and is still passed to slot 140.
                     Dim c7 As String() = New String(1) {}
+                    c7(0) = "0"
                     If CDWT.HasRows Then
                         If IsDBNull(CDWT("t1_J0151")) = False Then c7(0) = CDWT("t1_J0151")
                     End If

@@ -95,9 +95,12 @@ Partial Public Class FPDCLASSjH30
                     ' DIV 8 figures in 47 and 77–85.
                     strSQL2 += " AND t1.DIV=1+8"
                     sqlRd2 = dbj.ExecuteSql2(strSQL2)
-                    ' W holds the ten J00xx values and S the eight J15xx values. A value that
-                    ' is DBNull or missing stays Nothing.
+                    ' W holds the ten J00xx values and S the eight J15xx values. An amount
+                    ' that is DBNull or missing stays "0".
                     Dim W(10) As String
+                    For k As Integer = 0 To 9
+                        If k Mod 10 <> 0 Then W(k) = "0"
+                    Next
                     If sqlRd2.HasRows Then
                         If Not (IsDBNull(sqlRd2("t1_J0001"))) Then W(0) = sqlRd2("t1_J0001")
                         If Not (IsDBNull(sqlRd2("t1_J0011"))) Then W(1) = sqlRd2("t1_J0011")
@@ -128,6 +131,9 @@ Partial Public Class FPDCLASSjH30
                     strSQL2 += " AND t1.HCD=" & sqlRd("tb1_HCD")
                     sqlRd2 = dbj.ExecuteSql2(strSQL2)
                     Dim S(8) As String
+                    For k As Integer = 0 To 7
+                        S(k) = "0"
+                    Next
                     If sqlRd2.HasRows Then
                         If Not (IsDBNull(sqlRd2("t1_J1501"))) Then S(0) = sqlRd2("t1_J1501")
                         If Not (IsDBNull(sqlRd2("t1_J1502"))) Then S(1) = sqlRd2("t1_J1502")

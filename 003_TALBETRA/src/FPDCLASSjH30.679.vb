@@ -134,7 +134,7 @@ Partial Public Class FPDCLASSjH30
                     ' and so on up to t6 at DIV=16. Column n of the output therefore comes
                     ' from the row whose DIV is n+10. If any one of the six DIV rows is absent
                     ' for this year, prefecture and insurer, the joins produce no row, and
-                    ' every slot in strT stays Nothing.
+                    ' every amount slot in strT keeps "0".
                     strSQL2 += " AND t1.DIV=01+10 AND t2.DIV=02+10 AND t3.DIV=03+10 AND t4.DIV=04+10 AND t5.DIV=05+10 AND t6.DIV=06+10"
 
                     ' A new reader is taken for every outer row.
@@ -208,15 +208,14 @@ Partial Public Class FPDCLASSjH30
                     ' 24. The block that copies slots back into the t*_j* variables depends on
                     ' this layout, so both must change together.
                     Dim strT(60) As String
+                    For k As Integer = 0 To 59
+                        If k Mod 10 <> 0 Then strT(k) = "0"
+                    Next
 
-                    ' When the join returns no row, all 60 slots stay Nothing. The amount
-                    ' formatting that follows then hits the same Decimal.Parse failure as for
-                    ' a NULL column.
+                    ' When the join returns no row, every amount slot keeps "0" and is written
+                    ' as zero, as for a NULL column.
                     If OdrData2.HasRows = True Then
-                        ' A NULL column leaves its slot as Nothing. Later, the amount fields
-                        ' pass that Nothing to Decimal.Parse, which throws. The whole call
-                        ' then ends in the Catch below, with the records already appended
-                        ' still in JISYFDW.
+                        ' A NULL amount leaves its slot at "0".
                         If IsDBNull(OdrData2("t1_J0001")) = False Then
                             strT(0) = OdrData2("t1_J0001")
                         End If

@@ -80,6 +80,12 @@ Partial Public Class FPDCLASSjH30
 
                     Dim z41 As String() = New String(10) {}
                     Dim z42 As String() = New String(8) {}
+                    For k As Integer = 1 To 9
+                        z41(k) = "0"
+                    Next
+                    For k As Integer = 0 To 7
+                        z42(k) = "0"
+                    Next
 
                     AITE = ""
                     AITE &= "SELECT t1.J0001 As t1_J0001,t1.J0011 As t1_J0011,t1.J0012 As t1_J0012,t1.J0013 As t1_J0013,t1.J0014 As t1_J0014,t1.J0015 As t1_J0015,t1.J0016 As t1_J0016,t1.J0017 As t1_J0017,t1.J0018 As t1_J0018,t1.J0019 As t1_J0019"

@@ -90,6 +90,9 @@ Partial Public Class FPDCLASSjH30
 
                     SR = dbj.ExecuteSql2(SqlSel)
                     Dim ORYOU(9) As String
+                    For k As Integer = 0 To 8
+                        If k Mod 10 <> 0 Then ORYOU(k) = "0"
+                    Next
 
                     If SR.HasRows = True Then
                         If IsDBNull(SR("t1_J0001")) = False Then
@@ -133,6 +136,9 @@ Partial Public Class FPDCLASSjH30
 
                     SR = dbj.ExecuteSql2(SqlSel)
                     Dim ISHI(7) As String
+                    For k As Integer = 0 To 6
+                        ISHI(k) = "0"
+                    Next
 
                     If SR.HasRows = True Then
                         If IsDBNull(SR("t1_J4501")) = False Then
@@ -158,8 +164,7 @@ Partial Public Class FPDCLASSjH30
                         End If
                     End If
 
-                    ' A null column or missing row leaves the slot Nothing. Decimal.Parse rejects
-                    ' Nothing, so the method throws instead of writing zero.
+                    ' A null column or missing row leaves an amount slot at "0", written as zero.
                     Dim sJ0001 As String = ORYOU(0)    '往診料(往診料初診料(A000))算定保険者数
                     Dim sJ0011 As String = ORYOU(1)    '在宅医学総合管理料(A001)　算定患者数
                     Dim sJ0012 As String = ORYOU(2)    '往診料(往診料再診料(A000))算定患者数

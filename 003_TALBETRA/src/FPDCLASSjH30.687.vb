@@ -166,6 +166,9 @@ Partial Public Class FPDCLASSjH30
                     Dim Da5 As OdbcDataReader = dbj.ExecuteSql2(strSQLnum)
 
                     Dim t1j(60) As String
+                    For k As Integer = 0 To 59
+                        If k Mod 10 <> 0 Then t1j(k) = "0"
+                    Next
                     If Da5.HasRows = True Then
 
                         If IsDBNull(Da5("t1_J0001")) = False Then t1j(0) = Da5("t1_J0001")
@@ -250,6 +253,7 @@ Partial Public Class FPDCLASSjH30
                     Dim Da7 As OdbcDataReader = dbj.ExecuteSql2(strSQLnum)
 
                     Dim t2j(1) As String
+                    t2j(0) = "0"
                     If Da7.HasRows = True Then
                         If IsDBNull(Da7("t1_J0151")) = False Then t2j(0) = Da7("t1_J0151")
 

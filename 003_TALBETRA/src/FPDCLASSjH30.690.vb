@@ -91,6 +91,9 @@ Partial Public Class FPDCLASSjH30
                     Dim wJ0018 As String
                     Dim wJ0019 As String
                     Dim wARY(10) As String
+                    For k As Integer = 0 To 9
+                        If k Mod 10 <> 0 Then wARY(k) = "0"
+                    Next
                     If SSD.HasRows Then
                         If IsDBNull(SSD("t1_J0001")) = False Then
                             wARY(0) = SSD("t1_J0001")
@@ -143,6 +146,9 @@ Partial Public Class FPDCLASSjH30
                     Dim wJ2508 As String
                     Dim wJ2509 As String
                     Dim wARY2(8) As String
+                    For k As Integer = 0 To 7
+                        wARY2(k) = "0"
+                    Next
                     If SSD.HasRows Then
                         If IsDBNull(SSD("t1_J2501")) = False Then
                             wARY2(0) = SSD("t1_J2501")

@@ -79,8 +79,11 @@ Partial Public Class FPDCLASSjH30
 
                     ' Slot = 10 × (DIV − 2) + column position, with J0001 at 0 and J0011 to J0019
                     ' at 1 to 9. For example, t3 is DIV 4, so t3_J0013 lands in slot 23. A DBNull
-                    ' column, or no joined row, leaves its slot Nothing.
+                    ' amount, or no joined row, leaves its slot at "0".
                     Dim jisyf As String() = New String(60) {}
+                    For k As Integer = 0 To 59
+                        If k Mod 10 <> 0 Then jisyf(k) = "0"
+                    Next
                     If rs2.HasRows Then
                         '================================================================================
                         '人員
@@ -155,13 +158,14 @@ Partial Public Class FPDCLASSjH30
                     '計算金額
                     wSQL2 = ""
                     ' Calculated amount for the same year, prefecture and insurer, taken from
-                    ' JISY08F42B. When no row or a DBNull comes back, JISY42B(0) stays Nothing.
+                    ' JISY08F42B. When no row or a DBNull comes back, JISY42B(0) stays "0".
                     wSQL2 = wSQL2 & "SELECT t1.J0151 As t1_J0151"
                     wSQL2 = wSQL2 & " FROM JISY08F42B As t1"
                     wSQL2 = wSQL2 & " WHERE  t1.NENDO='" & w年度.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & rs("tb1_TCD") & " AND t1.HCD=" & rs("tb1_HCD")
                     rs2 = dbj.ExecuteSql2(wSQL2)
 
                     Dim JISY42B As String() = New String(1) {}
+                    JISY42B(0) = "0"
 
                     If rs2.HasRows Then
                         If IsDBNull(rs2("t1_J0151")) = False Then JISY42B(0) = rs2("t1_J0151")
@@ -295,9 +299,7 @@ Partial Public Class FPDCLASSjH30
                     ' DIV 3 to 7.
                     JISYFDW(48, OUTCNT) = If(LenB(dw11) < 10, dw11 & Space(10 - LenB(dw11)), dw11)
 
-                    ' The sign test and the digits both come from the same string. On these
-                    ' unscaled lines, a slot left Nothing raises an exception, so the function
-                    ' leaves through the Catch below.
+                    ' The sign test and the digits both come from the same string.
                     JISYFDW(86, OUTCNT) = If(dw21 >= 0, "0" & Math.Abs(Decimal.Parse(dw21)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(dw21)).ToString("000000000000"))
                     JISYFDW(87, OUTCNT) = If(dw31 >= 0, "0" & Math.Abs(Decimal.Parse(dw31)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(dw31)).ToString("000000000000"))
                     JISYFDW(88, OUTCNT) = If(dw41 >= 0, "0" & Math.Abs(Decimal.Parse(dw41)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(dw41)).ToString("000000000000"))

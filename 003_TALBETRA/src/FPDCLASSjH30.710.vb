@@ -61,9 +61,12 @@ Partial Public Class FPDCLASSjH30
                     ' insurer. It supplies the municipal figures, BUF01 to BUF10.
                     s = s & " AND t1.DIV=1+17"
                     dr1 = dbj.ExecuteSql2(s)
-                    ' This holds 11 slots, but only 0 to 9 are used. A slot stays Nothing when its
-                    ' column is null.
+                    ' This holds 11 slots, but only 0 to 9 are used. An amount slot keeps "0" when
+                    ' its column is null.
                     Dim t1_J00(10) As String
+                    For k As Integer = 0 To 9
+                        If k Mod 10 <> 0 Then t1_J00(k) = "0"
+                    Next
                     If dr1.HasRows = True Then
                         If Not IsDBNull(dr1("t1_J0001")) Then
                             t1_J00(0) = dr1("t1_J0001")
@@ -107,6 +110,9 @@ Partial Public Class FPDCLASSjH30
                     ' This holds 9 slots, but only 0 to 7 are used. J2507 is not selected, so slot
                     ' 6 holds J2508.
                     Dim t1_J25(8) As String
+                    For k As Integer = 0 To 7
+                        t1_J25(k) = "0"
+                    Next
                     If dr1.HasRows = True Then
                         If Not IsDBNull(dr1("t1_J2501")) Then
                             t1_J25(0) = dr1("t1_J2501")

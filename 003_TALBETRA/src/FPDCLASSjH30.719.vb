@@ -117,17 +117,20 @@ Partial Public Class FPDCLASSjH30
                     ' alias t1 to t6, while the totals row read by the outer query is DIV 16.
                     ' These are inner joins, so the query returns a row only when all six
                     ' categories exist for the same year, prefecture and insurer. If any one
-                    ' category is absent, nothing comes back and every JD slot stays Nothing.
+                    ' category is absent, nothing comes back and every JD amount slot keeps "0".
                     strSQL_T = strSQL_T & " AND t1.DIV=01+16 AND t2.DIV=02+16 AND t3.DIV=03+16 AND t4.DIV=04+16 AND t5.DIV=05+16 AND t6.DIV=06+16"
 
                     adoRsTOKUTEI_J = dbj.ExecuteSql2(strSQL_T)
 
                     Dim JD(60) As String
+                    For k0 As Integer = 0 To 59
+                        If k0 Mod 10 <> 0 Then JD(k0) = "0"
+                    Next
 
                     If adoRsTOKUTEI_J.HasRows = True Then
                         ' Slot JD(10*k + i): k is the alias number minus one (t1 = 0 up to t6 =
                         ' 5), and i is 0 for J0001 and 1 to 9 for J0011 to J0019. For example,
-                        ' JD(23) is t3.J0013. A NULL column leaves its slot Nothing.
+                        ' JD(23) is t3.J0013. A NULL amount leaves its slot at "0".
                         If Not IsDBNull(adoRsTOKUTEI_J("t1_J0001")) Then JD(0) = adoRsTOKUTEI_J("t1_J0001")
                         If Not IsDBNull(adoRsTOKUTEI_J("t1_J0011")) Then JD(1) = adoRsTOKUTEI_J("t1_J0011")
                         If Not IsDBNull(adoRsTOKUTEI_J("t1_J0012")) Then JD(2) = adoRsTOKUTEI_J("t1_J0012")
@@ -319,10 +322,8 @@ Partial Public Class FPDCLASSjH30
 
                     '--
                     JISYFDW(48, OUTCNT) = If(LenB(JD_01) < 10, JD_01 & StrDup(10 - LenB(JD_01), " "), JD_01)
-                    ' A JD value left Nothing, from a NULL column or a missing category row,
-                    ' reaches Decimal.Parse as a null string, which throws. The exception is
-                    ' wrapped below and the whole run stops, leaving the current row of JISYFDW
-                    ' partly filled and earlier rows in place. Category k (t1 to t6 as k = 0 to 5)
+                    ' A JD amount left at "0", from a NULL column or a missing category row, is
+                    ' written as zero. Category k (t1 to t6 as k = 0 to 5)
                     ' writes name field 48+k and numeric fields 86+9k to 94+9k. For example, t4
                     ' fills 51 and 113 to 121, matching the totals row's 47 and 77 to 85.
                     JISYFDW(86, OUTCNT) = If(JD_02 >= 0, "0" & Abs(Decimal.Parse(JD_02)).ToString("000000000000"), "-" & Abs(Decimal.Parse(JD_02)).ToString("000000000000"))

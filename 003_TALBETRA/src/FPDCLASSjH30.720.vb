@@ -96,8 +96,10 @@ Partial Public Class FPDCLASSjH30
                     ' Only slots 0 to 9 are filled, one for each selected column, and the rest
                     ' stay Nothing.
                     Dim 合計値(19) As String
-                    ' When no row matches, every slot stays Nothing, and the numeric formatting
-                    ' below then raises an exception that ends the whole call.
+                    For k As Integer = 0 To 9
+                        If k Mod 10 <> 0 Then 合計値(k) = "0"
+                    Next
+                    ' When no row matches, every amount slot keeps "0" and is written as zero.
                     If tb2.HasRows Then
                         If IsDBNull(tb2("t1_J0001")) <> True Then
                             合計値(0) = tb2("t1_J0001")
@@ -150,6 +152,9 @@ Partial Public Class FPDCLASSjH30
                     ' Slot 0 is never filled. J2507 is not selected, so slots 7 and 8 hold J2508
                     ' and J2509.
                     Dim 限度額所属(9) As String
+                    For k As Integer = 1 To 8
+                        限度額所属(k) = "0"
+                    Next
                     If tb2.HasRows Then
                         If IsDBNull(tb2("t1_J2501")) <> True Then
                             限度額所属(1) = tb2("t1_J2501")

@@ -107,9 +107,12 @@ Partial Public Class FPDCLASSjH30
 
                     RS2 = dbj.ExecuteSql2(strSQL2)
 
-                    ' Slots 0–8 are used. A value stays Nothing when no companion row exists or
+                    ' Slots 0–8 are used. An amount stays "0" when no companion row exists or
                     ' the column is DBNull.
                     Dim sho(9) As String
+                    For k As Integer = 0 To 8
+                        If k Mod 10 <> 0 Then sho(k) = "0"
+                    Next
                     If RS2.HasRows Then
                         If IsDBNull(RS2("t1_J0001")) = False Then sho(0) = RS2("t1_J0001")
                         If IsDBNull(RS2("t1_J0011")) = False Then sho(1) = RS2("t1_J0011")
@@ -132,8 +135,11 @@ Partial Public Class FPDCLASSjH30
 
                     RS2 = dbj.ExecuteSql2(strSQL2)
 
-                    ' Slots 0–6 are used, with the same Nothing rule as sho.
+                    ' Slots 0–6 are used, with the same "0" rule as sho.
                     Dim sho2(7) As String
+                    For k As Integer = 0 To 6
+                        sho2(k) = "0"
+                    Next
                     If RS2.HasRows Then
                         If IsDBNull(RS2("t1_J4501")) = False Then sho2(0) = RS2("t1_J4501")
                         If IsDBNull(RS2("t1_J4502")) = False Then sho2(1) = RS2("t1_J4502")

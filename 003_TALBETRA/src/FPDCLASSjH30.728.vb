@@ -154,18 +154,18 @@ Partial Public Class FPDCLASSjH30
                     ' SQL evaluates 01+1 through 06+1 to DIV 2 through 7, so t1 is DIV=2 and t6 is
                     ' DIV=7. The DIV=1 row is the one read by the outer query. All six tables are
                     ' inner-joined on NENDO, TCD and HCD. If any one of the six DIV rows is
-                    ' missing, no row comes back and every cs entry stays Nothing.
+                    ' missing, no row comes back and every cs amount entry keeps "0".
                     SQL1 = SQL1 & " AND t1.DIV=01+1 AND t2.DIV=02+1 AND t3.DIV=03+1 AND t4.DIV=04+1 AND t5.DIV=05+1 AND t6.DIV=06+1"
 
                     dbREADER1 = dbj.ExecuteSql2(SQL1)
 
                     ' cs(k*10 + j) holds table t(k+1): j = 0 is J0001 and j = 1 to 9 are J0011 to
-                    ' J0019, so cs(34) is t4.J0014. An entry stays Nothing for a NULL column and
-                    ' when the join returns no row. A Nothing entry reaches an unscaled amount
-                    ' field as Decimal.Parse(Nothing), which throws. The ×100000 fields pass
-                    ' through CDbl first, which turns a Nothing string into 0, so they come out as
-                    ' zero.
+                    ' J0019, so cs(34) is t4.J0014. An amount entry keeps "0" for a NULL column
+                    ' and when the join returns no row, and is written as zero.
                     Dim cs(60) As String
+                    For k0 As Integer = 0 To 59
+                        If k0 Mod 10 <> 0 Then cs(k0) = "0"
+                    Next
                     If dbREADER1.HasRows = True Then
 
                         If Not IsDBNull(dbREADER1("t1_J0001")) Then
@@ -364,6 +364,7 @@ Partial Public Class FPDCLASSjH30
                     ' and HCD. Only cs1(0) is used.
                     dbREADER1 = dbj.ExecuteSql2(SQL1)
                     Dim cs1(1) As String
+                    cs1(0) = "0"
                     If dbREADER1.HasRows = True Then
 
                         If Not IsDBNull(dbREADER1("t1_J0151")) Then

@@ -117,11 +117,13 @@ Partial Public Class FPDCLASSjH30
                     ' but DIV 9 instead of 8.
                     SqlStr2 += " AND t1.DIV=1+8"
                     RS2 = dbj.ExecuteSql2(SqlStr2)
-                    ' Declared inside the loop, so every record starts with all entries Nothing,
-                    ' and index 10 is never filled. An entry left Nothing by a missing row or a
-                    ' NULL column reaches Decimal.Parse below, which throws on Nothing and ends
-                    ' the run.
+                    ' Declared inside the loop, and index 10 is never filled. An amount entry
+                    ' keeps "0" when its row is missing or its column is NULL, and is written as
+                    ' zero.
                     Dim J09F21_J0001(10) As String
+                    For k As Integer = 0 To 9
+                        If k Mod 10 <> 0 Then J09F21_J0001(k) = "0"
+                    Next
                     If RS2.HasRows = True Then
                         If IsDBNull(RS2("t1_J0001")) <> True Then J09F21_J0001(0) = RS2("t1_J0001")
                         If IsDBNull(RS2("t1_J0011")) <> True Then J09F21_J0001(1) = RS2("t1_J0011")
@@ -152,6 +154,9 @@ Partial Public Class FPDCLASSjH30
                     RS2 = dbj.ExecuteSql2(SqlStr2)
                     ' J1507 is not selected, so index 6 holds J1508 and index 7 holds J1509.
                     Dim J09F22_J1501(8) As String
+                    For k As Integer = 0 To 7
+                        J09F22_J1501(k) = "0"
+                    Next
                     If RS2.HasRows = True Then
                         If IsDBNull(RS2("t1_J1501")) <> True Then J09F22_J1501(0) = RS2("t1_J1501")
                         If IsDBNull(RS2("t1_J1502")) <> True Then J09F22_J1501(1) = RS2("t1_J1502")

@@ -99,9 +99,12 @@ Partial Public Class FPDCLASSjH30
                     strSQL2 = strSQL2 & " AND t1.DIV=1+23"
 
                     myreadertb2 = dbj.ExecuteSql2(strSQL2)
-                    ' Eleven slots, of which 0 to 9 are filled. A slot stays Nothing when its
-                    ' column is NULL or no row is found.
+                    ' Eleven slots, of which 0 to 9 are filled. An amount slot keeps "0" when
+                    ' its column is NULL or no row is found.
                     Dim f1ｼｭｻｲ(10) As String
+                    For k As Integer = 0 To 9
+                        If k Mod 10 <> 0 Then f1ｼｭｻｲ(k) = "0"
+                    Next
                     If myreadertb2.HasRows Then
 
                         If IsDBNull(myreadertb2("t1_J0001")) = False Then
@@ -150,6 +153,9 @@ Partial Public Class FPDCLASSjH30
                     myreadertb2 = dbj.ExecuteSql2(strSQL2)
                     ' Nine slots, of which 0 to 7 are filled from J2501 to J2506, J2508 and J2509.
                     Dim f2ｼｭｻｲ(8) As String
+                    For k As Integer = 0 To 7
+                        f2ｼｭｻｲ(k) = "0"
+                    Next
                     If myreadertb2.HasRows Then
 
                         If IsDBNull(myreadertb2("t1_J2501")) = False Then

@@ -116,9 +116,12 @@ Partial Public Class FPDCLASSjH30
                     ' and HCD.
                     strSQLi &= " AND t1.DIV=1+38"
                     reci = dbj.ExecuteSql2(strSQLi)
-                    ' Slots 0 to 8 are used. A slot stays Nothing when no detail row exists or
-                    ' its column is NULL.
+                    ' Slots 0 to 8 are used. An amount slot keeps "0" when no detail row
+                    ' exists or its column is NULL.
                     Dim 商品売上額計(9) As String
+                    For k As Integer = 0 To 8
+                        If k Mod 10 <> 0 Then 商品売上額計(k) = "0"
+                    Next
                     If reci.HasRows = True Then
                         If IsDBNull(reci("t1_J0001")) = False Then
                             商品売上額計(0) = reci("t1_J0001")
@@ -165,8 +168,11 @@ Partial Public Class FPDCLASSjH30
                             & " AND t1.TCD=" & rec("tb1_TCD") _
                             & " AND t1.HCD=" & rec("tb1_HCD")
                     reci = dbj.ExecuteSql2(strSQLi)
-                    ' Slots 0 to 6 are used, with the same Nothing rule as the array above.
+                    ' Slots 0 to 6 are used, with the same "0" rule as the array above.
                     Dim 全品売上額計(7) As String
+                    For k As Integer = 0 To 6
+                        全品売上額計(k) = "0"
+                    Next
                     If reci.HasRows = True Then
                         If IsDBNull(reci("t1_J3501")) = False Then
                             全品売上額計(0) = reci("t1_J3501")

@@ -203,20 +203,21 @@ Partial Public Class FPDCLASSjH30
 
                     ' t1 to t6 are DIV 2 to 7 (written as 01+1 to 06+1), while the outer summary
                     ' row is DIV 1. The six copies are inner-joined, so a year and insurer missing
-                    ' any one of these DIV rows yields no detail row, and all sixty slots stay
-                    ' Nothing.
+                    ' any one of these DIV rows yields no detail row, and every amount slot keeps
+                    ' "0".
                     dc3 = dbj.ExecuteSql2(strWHERE)
 
                     ' Slot layout: index = block × 10 + column position. Blocks 0 to 5 are t1 to
                     ' t6, and positions follow J0001, then J0011 to J0019. For example t3_J0014 is
                     ' block 2, position 4, so it lands in データ(24). Slot 60 is never filled, and a
-                    ' NULL column leaves its slot as Nothing.
+                    ' NULL amount leaves its slot at "0".
                     Dim データ(60) As String
+                    For k0 As Integer = 0 To 59
+                        If k0 Mod 10 <> 0 Then データ(k0) = "0"
+                    Next
 
-                    ' Nothing is read when the detail query is empty. For a field not scaled by
-                    ' 100000, a slot left Nothing reaches Decimal.Parse below as Nothing, which
-                    ' throws ArgumentNullException. The exception is then rethrown with the method
-                    ' name.
+                    ' Nothing is read when the detail query is empty, and every amount slot keeps
+                    ' "0".
                     If dc3.HasRows = True Then
                         If IsDBNull(dc3("t1_J0001")) = False Then
                             データ(0) = dc3("t1_J0001")
@@ -429,6 +430,7 @@ Partial Public Class FPDCLASSjH30
                     dc3 = dbj.ExecuteSql2(strWHERE)
 
                     Dim データII(1) As String
+                    データII(0) = "0"
                     If dc3.HasRows = True Then
                         If IsDBNull(dc3("t1_J0151")) = False Then
                             データII(0) = dc3("t1_J0151")

@@ -110,12 +110,15 @@ Partial Public Class FPDCLASSjH30
                     ''2013/05/13（E）
 
                     Dim arySet(60) As String
+                    For k0 As Integer = 0 To 59
+                        If k0 Mod 10 <> 0 Then arySet(k0) = "0"
+                    Next
                     ' arySet holds group k (DIV 10 + k) at indexes (k - 1) x 10 to (k - 1) x 10 +
                     ' 9, with J0001 first and then J0011 to J0019. For example, t3_J0014 lands at
-                    ' 24 and index 60 is never filled. A NULL column leaves its element Nothing,
-                    ' and so does every element when the join returns no row. In the names below,
-                    ' Jk is the code of group k and Jmk is column J001m of group k, so J21 is
-                    ' J0012 of group 1.
+                    ' 24 and index 60 is never filled. A NULL amount leaves its element at "0",
+                    ' and so does every amount element when the join returns no row. In the names
+                    ' below, Jk is the code of group k and Jmk is column J001m of group k, so J21
+                    ' is J0012 of group 1.
                     If adoR2.HasRows Then
                         '2013/05/13(S)
                         If Not IsDBNull(adoR2("t1_J0001")) Then arySet(0) = adoR2("t1_J0001")

@@ -109,9 +109,12 @@ Partial Public Class FPDCLASSjH30
                     rs2 = dbj.ExecuteSql2(sql2)
                     ' There are 61 slots and indexes 0 to 59 are used: ten per division, in the
                     ' order t1 to t6. Within a block, offset 0 holds J0001 and offsets 1 to 9 hold
-                    ' J0011 to J0019. For example, t3.J0014 goes to wa(24). A slot stays Nothing
-                    ' when its column is NULL or the detail query returns no rows.
+                    ' J0011 to J0019. For example, t3.J0014 goes to wa(24). An amount slot keeps
+                    ' "0" when its column is NULL or the detail query returns no rows.
                     Dim wa(60) As String
+                    For k0 As Integer = 0 To 59
+                        If k0 Mod 10 <> 0 Then wa(k0) = "0"
+                    Next
                     If rs2.HasRows Then
                         If Not (IsDBNull(rs2("t1_J0001"))) Then
                             wa(0) = rs2("t1_J0001")
@@ -414,9 +417,8 @@ Partial Public Class FPDCLASSjH30
                     ' record uses label 47 and fields 77 to 84.
                     JISYFDW(48, OUTCNT) = If(LenB(T_J0001) < 10, T_J0001 & Space(10 - LenB(T_J0001)), T_J0001)
                     ' The division values are strings, so the ">= 0" test converts them at run
-                    ' time. A slot left Nothing passes that test as zero, but
-                    ' Decimal.Parse(Nothing) throws. Any such throw ends the whole export through
-                    ' the Catch, not just this row. Decimal.Parse reads with the current culture.
+                    ' time. A slot left at "0" is written as zero. Decimal.Parse reads with the
+                    ' current culture.
                     JISYFDW(85, OUTCNT) = If(T_J0011 >= 0, "0" & Abs(Decimal.Parse(T_J0011)).ToString("000000000000"), "-" & Abs(Decimal.Parse(T_J0011)).ToString("000000000000"))
                     JISYFDW(86, OUTCNT) = If(T_J0012 >= 0, "0" & Abs(Decimal.Parse(T_J0012)).ToString("000000000000"), "-" & Abs(Decimal.Parse(T_J0012)).ToString("000000000000"))
                     JISYFDW(87, OUTCNT) = If(T_J0013 >= 0, "0" & Abs(Decimal.Parse(T_J0013)).ToString("000000000000"), "-" & Abs(Decimal.Parse(T_J0013)).ToString("000000000000"))

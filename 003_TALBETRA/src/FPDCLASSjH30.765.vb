@@ -95,7 +95,7 @@ Partial Public Class FPDCLASSjH30
                     ' Each breakdown is a row of the same table with DIV 20 to 25 (01+19 through
                     ' 06+19), beside the main row at DIV 19. The self-join yields a row only when
                     ' all six DIV rows exist for that year, prefecture and insurer, so one missing
-                    ' breakdown leaves every YOTEI_Title slot as Nothing.
+                    ' breakdown leaves every YOTEI_Title amount slot at "0".
                     ALLSQL = ALLSQL & " AND t1.DIV=01+19 AND t2.DIV=02+19 AND t3.DIV=03+19 AND t4.DIV=04+19 AND t5.DIV=05+19 AND t6.DIV=06+19"
 
 
@@ -105,6 +105,9 @@ Partial Public Class FPDCLASSjH30
                     ' place in J0001, J0011 to J0019. For example, t3_J0014 goes to 20 + 4 = 24.
                     ' Slot 60 is never filled.
                     Dim YOTEI_Title(60) As String
+                    For k0 As Integer = 0 To 59
+                        If k0 Mod 10 <> 0 Then YOTEI_Title(k0) = "0"
+                    Next
                     If Rs1.HasRows Then
                         If IsDBNull(Rs1("t1_J0001")) <> True Then YOTEI_Title(0) = Rs1("t1_J0001")
                         If IsDBNull(Rs1("t1_J0011")) <> True Then YOTEI_Title(1) = Rs1("t1_J0011")
@@ -286,9 +289,8 @@ Partial Public Class FPDCLASSjH30
                     ' (tt06) starts at 101. Fields 7 to 46, 54 to 76 and 133 to 200 are not
                     ' assigned here.
                     JISYFDW(48, OUTCNT) = If(LenB(tt04_J0001) < 10, tt04_J0001 & Space(10 - LenB(tt04_J0001)), tt04_J0001)
-                    ' Every breakdown value must be present and numeric. Decimal.Parse throws on
-                    ' Nothing or on text, and the Catch then ends the whole run rather than
-                    ' skipping this insurer.
+                    ' A missing breakdown value is written as zero. Decimal.Parse throws on text,
+                    ' and the Catch then ends the whole run rather than skipping this insurer.
                     JISYFDW(85, OUTCNT) = If(tt04_J0011 >= 0, "0" & Abs(Decimal.Parse(tt04_J0011)).ToString("000000000000"), "-" & Abs(Decimal.Parse(tt04_J0011)).ToString("000000000000"))
                     JISYFDW(86, OUTCNT) = If(tt04_J0012 >= 0, "0" & Abs(Decimal.Parse(tt04_J0012)).ToString("000000000000"), "-" & Abs(Decimal.Parse(tt04_J0012)).ToString("000000000000"))
                     JISYFDW(87, OUTCNT) = If(tt04_J0013 >= 0, "0" & Abs(Decimal.Parse(tt04_J0013)).ToString("000000000000"), "-" & Abs(Decimal.Parse(tt04_J0013)).ToString("000000000000"))

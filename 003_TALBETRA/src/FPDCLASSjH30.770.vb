@@ -194,7 +194,7 @@ Partial Public Class FPDCLASSjH30
                                     & " t1.NENDO='" & tb1_NENDOS.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & tebsuRrs1("tb1_TCD") & " AND t1.HCD=" & tebsuRrs1("tb1_HCD")
                     ' DIV 2 to 7 select the six period rows t1 to t6; SQL evaluates 01+1 as 2, and
                     ' so on. The six copies are inner-joined, so one missing DIV row leaves the
-                    ' whole result empty and every JVal entry Nothing.
+                    ' whole result empty and every JVal amount entry at "0".
                     pJ_FPD = pJ_FPD & " AND t1.DIV=01+1" _
                                     & " AND t2.DIV=02+1" _
                                     & " AND t3.DIV=03+1" _
@@ -205,6 +205,9 @@ Partial Public Class FPDCLASSjH30
                     ' JVal holds period p (0 for t1 to 5 for t6) at index p*10 + k. Here k is 0
                     ' for J0001 and 1 to 9 for J0011 to J0019, so t3_J0015 sits at 2*10 + 5 = 25.
                     Dim JVal(60) As String
+                    For k0 As Integer = 0 To 59
+                        If k0 Mod 10 <> 0 Then JVal(k0) = "0"
+                    Next
 
                     If tebsuRrs2.HasRows Then
                         If Not IsDBNull(tebsuRrs2("t1_J0001")) Then JVal(0) = tebsuRrs2("t1_J0001")
@@ -289,7 +292,8 @@ Partial Public Class FPDCLASSjH30
                                     & tebsuRrs1("tb1_HCD")
                     tebsuRrs2 = dbj.ExecuteSql2(pJ_FPD)
                     Dim J0151(1) As String
-                    ' Without a JISY09F22 row or with a NULL J0151, the value stays Nothing for
+                    J0151(0) = "0"
+                    ' Without a JISY09F22 row or with a NULL J0151, the value stays "0" for
                     ' this row.
                     If tebsuRrs2.HasRows Then
                         If Not IsDBNull(tebsuRrs2("t1_J0151")) Then J0151(0) = tebsuRrs2("t1_J0151")
@@ -412,9 +416,8 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(85, OUTCNT) = If(tebsuRrs1("tb1_J0019") >= 0, "0" & Math.Abs(Decimal.Parse(tebsuRrs1("tb1_J0019"))).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(tebsuRrs1("tb1_J0019"))).ToString("000000000000"))
                     JISYFDW(48, OUTCNT) = If(LenB(t1_J0001) < 10, t1_J0001 & New String(" ", 10 - LenB(t1_J0001)), t1_J0001)
 
-                    ' A period value left as Nothing reaches Decimal.Parse in both branches and
-                    ' throws. A missing period row or a NULL column therefore stops the whole run
-                    ' with the wrapped exception below.
+                    ' A missing period row or a NULL column leaves the period value at "0", written
+                    ' as zero.
                     JISYFDW(86, OUTCNT) = If(t1_J0011 >= 0, "0" & Math.Abs(Decimal.Parse(t1_J0011)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(t1_J0011)).ToString("000000000000"))
                     JISYFDW(87, OUTCNT) = If(t1_J0012 >= 0, "0" & Math.Abs(Decimal.Parse(t1_J0012)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(t1_J0012)).ToString("000000000000"))
                     JISYFDW(88, OUTCNT) = If(t1_J0013 >= 0, "0" & Math.Abs(Decimal.Parse(t1_J0013)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(t1_J0013)).ToString("000000000000"))

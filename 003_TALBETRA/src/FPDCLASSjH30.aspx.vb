@@ -134,6 +134,9 @@ Partial Public Class FPDCLASSjH30
                     ODR2 = dbj.ExecuteSql2(SQLSTR2)
 
                     Dim cRU(15) As String
+                    For k As Integer = 0 To 8
+                        cRU(k) = "0"
+                    Next
                     If ODR2.HasRows Then
                         If Not (IsDBNull(ODR2("t1_J0161"))) Then
                             cRU(0) = ODR2("t1_J0161")
@@ -203,6 +206,9 @@ Partial Public Class FPDCLASSjH30
                     ODR2 = dbj.ExecuteSql2(SQLSTR2)
 
                     Dim cZI(9) As String
+                    For k As Integer = 0 To 8
+                        cZI(k) = "0"
+                    Next
                     If ODR2.HasRows Then
                         If Not (IsDBNull(ODR2("t1_J1311"))) Then
                             cZI(0) = ODR2("t1_J1311")
