@@ -36,6 +36,31 @@ Public Class ClassRuleTests
         Assert.Equal(8D, CDec(TestDb.Value("SELECT J6073 FROM JISNC13 WHERE TCD = 36 AND HCD = 301")))
     End Sub
 
+    ''' <summary>ClsTenki.J0604転1～4（前年度の月報 GETUA0 を年報 JISY07041 に写す）：区分の行が２つある組合でも合計は１回だけ数え、別の年度の行は書き換えない</summary>
+    <Fact>
+    Public Sub 転記_区分が２行でも月報の合計は１回_別の年度はそのまま()
+        TestDb.Exec("DELETE FROM JISY07041 WHERE TCD = 36")
+        TestDb.Exec("DELETE FROM GETUA0 WHERE TCD = 36")
+        TestDb.Exec("INSERT INTO JISY07041 (NENDO, TCD, HCD, DIV, CHKKEY, J5291) VALUES " &
+                    "('2024/04/01', 36, 301, 0, 'a', 0), ('2024/04/01', 36, 301, 1, 'b', 0), ('2023/04/01', 36, 301, 0, 'c', 88)")
+        TestDb.Exec("INSERT INTO GETUA0 (NENDO, TUKI, TCD, HCD, G0A113) VALUES ('2022/04/01', '2022/03/01', 36, 301, 5), ('2022/04/01', '2022/04/01', 36, 301, 6)")
+        Dim ten As New TALBETRA.ClsTenki
+        ten.Open()
+        Try
+            ten.gﾈﾝﾄﾞ = 年度
+            ten.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = 36
+            ten.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = 301
+            ten.J0604転1(0)
+            ten.J0604転2()
+            ten.J0604転3()
+            ten.J0604転4()
+        Finally
+            ten.Close()
+        End Try
+        Assert.Equal(11D, CDec(TestDb.Value("SELECT J5291 FROM JISY07041 WHERE TCD = 36 AND HCD = 301 AND NENDO = '2024/04/01' AND DIV = 0")))
+        Assert.Equal(88D, CDec(TestDb.Value("SELECT J5291 FROM JISY07041 WHERE TCD = 36 AND HCD = 301 AND NENDO = '2023/04/01'")))
+    End Sub
+
     ''' <summary>ClsKousin.J060113更21（SqlTextQuoted）：引用符を含む事業名（J0010）も SQL を壊さずワーク JISY07WK に写る</summary>
     <Fact>
     Public Sub 引用符を含む事業名をそのまま写す()

@@ -63,6 +63,22 @@ Public Class FdRuleTests
         Assert.Equal("有", rec.Substring(132, 1))
     End Sub
 
+    ''' <summary>様式９の３（DJOY08031F03）：内訳の行（DIV 11～16）がまだない保険者も、内訳の金額を 0 として書き出す</summary>
+    <Fact>
+    Public Sub 様式9の3は内訳の行がなくても0で書き出す()
+        TestDb.Exec("DELETE FROM JISY09F31 WHERE TCD = 35 AND HCD = 103")
+        TestDb.Exec("INSERT INTO JISY09F31 (NENDO, TCD, HCD, DIV, J0001, J0011) VALUES ('2022/01/01', 35, 103, 10, '1', 7)")
+        Dim fd As New FPDCLASSjH30
+        fd.Open("kokuho")
+        Try
+            Assert.True(fd.DJOY08031F03("2022/01/01", "2022/01/01", "35", "103"))
+            Assert.Equal("0000000000007", fd.JISYFDW(77, fd.OUTCNT))
+            Assert.Equal("0000000000000", fd.JISYFDW(86, fd.OUTCNT))
+        Finally
+            fd.Close()
+        End Try
+    End Sub
+
     ''' <summary>CSV の 1 行：ClsMaej.JIS前 が作ったキー行（文字の列は既定の空文字）に値を入れると、様式１の行にその値が並ぶ</summary>
     <Fact>
     Public Sub 様式1のCSVの行はキー行の値を持つ()
