@@ -239,14 +239,15 @@ Partial Public Class ClsPrtput
                         Sql_Jisy1 += ",J401009 =  " & "'" + Replace(rs("tb2_J0010").ToString, "'", "''") + "'"
                     End If
 
+                    Dim nullPos As Integer = Sql_Jisy1.Length
                     ' The groups below follow the same DIV-to-column rule. Source J00nn always
                     ' goes to target group J401n0, so J0011 fills J4011xx, J0017 fills J4017xx,
                     ' and so on.
                     If rs("tb2_DIV") = 46 Then
                         ' From here on the values go in as bare SQL literals with no quotes. Only
                         ' J0010 above is written as a quoted string. A null source value becomes
-                        ' an empty string, which leaves the assignment with no value; the
-                        ' statement then fails and the loop stops, so later rows are not written.
+                        ' an empty string, and that assignment is given NULL before the WHERE
+                        ' clause is added.
                         Sql_Jisy1 += ",J401101 =  " & rs("tb2_J0011").ToString
                     End If
                     If rs("tb2_DIV") = 47 Then
@@ -470,6 +471,8 @@ Partial Public Class ClsPrtput
                         Sql_Jisy1 += ",J401909 =  " & rs("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    Sql_Jisy1 = Sql_Jisy1.Substring(0, nullPos) & (Sql_Jisy1.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The key values come from the joined row, so each DIV row updates only the
                     ' one summary record with the same fiscal year, prefecture and HCD. TCD and
                     ' HCD are inserted as numbers without quotes.
