@@ -256,6 +256,7 @@ Partial Public Class ClsPrtput
                         sql += ",J101007 =  " & "'" + PRDR.Item("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
+                    Dim nullPos As Integer = sql.Length
                     If PRDR.Item("tb2_DIV") = 1 Then
                         sql += ",J101101 =  " & PRDR.Item("tb2_J0011").ToString
                     End If
@@ -454,6 +455,8 @@ Partial Public Class ClsPrtput
                         sql += ",J101907 =  " & PRDR.Item("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    sql = sql.Substring(0, nullPos) & (sql.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The update targets the tb1 row that produced this reader row, using all
                     ' three join keys. NENDO is re-quoted from the value read back, and TCD
                     ' and HCD are written unquoted as numbers.

@@ -253,10 +253,10 @@ Partial Public Class ClsPrtput
                         updatesql += ",J201007 =  " & "'" + Replace(dr("tb2_J0010").ToString, "'", "''") + "'"
                     End If
 
+                    Dim nullPos As Integer = updatesql.Length
                     ' J0011 to J0019 are pasted in unquoted, so their text must already be a
-                    ' valid SQL number. A null gives empty text, leaving nothing after the
-                    ' equals sign. The database then rejects that UPDATE and the error comes
-                    ' out of the Catch.
+                    ' valid SQL number. A null gives empty text, and that assignment is given
+                    ' NULL before the WHERE clause is added.
                     If dr("tb2_DIV") = 10 Then
                         updatesql += ",J201101 =  " + dr("tb2_J0011").ToString
                     End If
@@ -456,6 +456,8 @@ Partial Public Class ClsPrtput
                         updatesql += ",J201907 =  " + dr("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    updatesql = updatesql.Substring(0, nullPos) & (updatesql.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The WHERE uses the same NENDO, TCD and HCD as the source row, so each
                     ' UPDATE touches exactly the row it was read from. TCD and HCD go in
                     ' unquoted as numbers.

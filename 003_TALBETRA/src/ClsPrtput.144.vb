@@ -226,6 +226,7 @@ Partial Public Class ClsPrtput
                     If reader.Item("tb2_DIV") = 25 Then '25番目
                         sqlstr2 += ",J301007 =  " & "'" + reader.Item("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
+                    Dim nullPos As Integer = sqlstr2.Length
                     ' J0011 and the figures after it go in unquoted, so their text form must be a
                     ' valid SQL number.
                     If reader.Item("tb2_DIV") = 19 Then '19番目
@@ -396,6 +397,8 @@ Partial Public Class ClsPrtput
                     If reader.Item("tb2_DIV") = 25 Then '25番目
                         sqlstr2 += ",J301907 =  " & reader.Item("tb2_J0019").ToString
                     End If
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    sqlstr2 = sqlstr2.Substring(0, nullPos) & (sqlstr2.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The key comes from tb1, so each update writes back to the JISYFINP3 row the
                     ' joined figures came from. NENDO is quoted; TCD and HCD go in as bare
                     ' numbers.

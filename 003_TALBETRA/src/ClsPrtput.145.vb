@@ -192,6 +192,7 @@ Partial Public Class ClsPrtput
                     If odReader("tb2_DIV") = 32 Then wSql2 += ",J401005 =  " & "'" + odReader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     If odReader("tb2_DIV") = 33 Then wSql2 += ",J401006 =  " & "'" + odReader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     If odReader("tb2_DIV") = 34 Then wSql2 += ",J401007 =  " & "'" + odReader("tb2_J0010").ToString.Replace("'", "''") + "'"
+                    Dim nullPos As Integer = wSql2.Length
                     ' Only J0010 is quoted and has its single quotes doubled. From here on the
                     ' figures are written unquoted, so each must render as a valid SQL literal.
                     If odReader("tb2_DIV") = 28 Then wSql2 += ",J401101 =  " & odReader("tb2_J0011").ToString
@@ -250,6 +251,8 @@ Partial Public Class ClsPrtput
                     If odReader("tb2_DIV") = 32 Then wSql2 += ",J401905 =  " & odReader("tb2_J0019").ToString
                     If odReader("tb2_DIV") = 33 Then wSql2 += ",J401906 =  " & odReader("tb2_J0019").ToString
                     If odReader("tb2_DIV") = 34 Then wSql2 += ",J401907 =  " & odReader("tb2_J0019").ToString
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    wSql2 = wSql2.Substring(0, nullPos) & (wSql2.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The key comes from the tb1 side of the joined row, so each update reaches
                     ' the same summary row the record was joined to. TCD and HCD are written
                     ' unquoted.
