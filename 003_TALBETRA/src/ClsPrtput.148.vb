@@ -242,10 +242,11 @@ Partial Public Class ClsPrtput
                         SQLstr2 += ",J101007 =  " & "'" & tb2_Reader("tb2_J0010").ToString.Replace("'", "''") & "'"
                     End If
 
+                    Dim nullPos As Integer = SQLstr2.Length
                     ' J0011 to J0019 are written as bare numbers, without quotes. A null source
-                    ' turns into empty text and leaves the assignment with no value, which the
-                    ' database rejects and which ends the method with an exception. The numeric
-                    ' text follows the current culture's ToString format.
+                    ' turns into empty text, and that assignment is given NULL before the WHERE
+                    ' clause is added. The numeric text follows the current culture's ToString
+                    ' format.
                     If tb2_Reader("tb2_DIV") = 1 Then
                         SQLstr2 += ",J101101 =  " & tb2_Reader("tb2_J0011").ToString
                     End If
@@ -444,6 +445,8 @@ Partial Public Class ClsPrtput
                         SQLstr2 += ",J101907 =  " & tb2_Reader("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    SQLstr2 = SQLstr2.Substring(0, nullPos) & (SQLstr2.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The key comes from the joined tb1 columns, so each statement updates exactly
                     ' the record its detail row was joined to. Records with different HCD under
                     ' the same TCD are updated separately.

@@ -233,6 +233,7 @@ Partial Public Class ClsPrtput
                     If dbsn("tb2_DIV") = 15 Then upd += ",J201006 =  " & "'" + dbsn("tb2_J0010").ToString.Replace("'", "''") + "'"
                     If dbsn("tb2_DIV") = 16 Then upd += ",J201007 =  " & "'" + dbsn("tb2_J0010").ToString.Replace("'", "''") + "'"
 
+                    Dim nullPos As Integer = upd.Length
                     ' 家屋
                     If dbsn("tb2_DIV") = 10 Then upd += ",J201101 =  " & dbsn("tb2_J0011").ToString
                     If dbsn("tb2_DIV") = 11 Then upd += ",J201102 =  " & dbsn("tb2_J0011").ToString
@@ -314,6 +315,8 @@ Partial Public Class ClsPrtput
                     If dbsn("tb2_DIV") = 15 Then upd += ",J201906 =  " & dbsn("tb2_J0019").ToString
                     If dbsn("tb2_DIV") = 16 Then upd += ",J201907 =  " & dbsn("tb2_J0019").ToString
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    upd = upd.Substring(0, nullPos) & (upd.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The WHERE keys come from the tb1 side of the join, so each UPDATE targets
                     ' the rows with this year, prefecture and plant.
                     upd += " where NENDO = '" & dbsn("tb1_NENDO") & "'" & " and TCD = " & dbsn("tb1_TCD") & " and HCD = " & dbsn("tb1_HCD") & ";"

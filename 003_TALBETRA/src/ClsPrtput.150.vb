@@ -204,10 +204,10 @@ Partial Public Class ClsPrtput
                     If dr("tb2_DIV") = 24 Then strUpd += ",J301006 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     If dr("tb2_DIV") = 25 Then strUpd += ",J301007 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
 
+                    Dim nullPos As Integer = strUpd.Length
                     ' J0011 to J0019 go in unquoted, exactly as ToString renders them. A NULL
-                    ' renders as empty text, which leaves "= ," in the statement; the database
-                    ' then rejects it, and the error reaches the caller as the wrapped exception.
-                    ' J0016 is not read, so the J3016xx columns are left alone.
+                    ' renders as empty text, and that assignment is given NULL before the WHERE
+                    ' clause is added. J0016 is not read, so the J3016xx columns are left alone.
                     If dr("tb2_DIV") = 19 Then strUpd += ",J301101 =  " + dr("tb2_J0011").ToString
                     If dr("tb2_DIV") = 20 Then strUpd += ",J301102 =  " + dr("tb2_J0011").ToString
                     If dr("tb2_DIV") = 21 Then strUpd += ",J301103 =  " + dr("tb2_J0011").ToString
@@ -272,6 +272,8 @@ Partial Public Class ClsPrtput
                     If dr("tb2_DIV") = 24 Then strUpd += ",J301906 =  " + dr("tb2_J0019").ToString
                     If dr("tb2_DIV") = 25 Then strUpd += ",J301907 =  " + dr("tb2_J0019").ToString
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    strUpd = strUpd.Substring(0, nullPos) & (strUpd.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The keys come from the JISYFINP3 side of the joined row, so the statement
                     ' targets the row the join matched. Only NENDO is quoted; TCD and HCD are
                     ' inserted as numbers.
