@@ -230,6 +230,7 @@ Partial Public Class ClsPrtput
                         sUpdateSql += ",J101007 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
+                    Dim nullPos As Integer = sUpdateSql.Length
                     ' J0010 is written as quoted text. J0011 to J0019 are written as bare values
                     ' from ToString, so their text must be a number the database accepts.
                     If dr("tb2_DIV") = 1 Then
@@ -430,6 +431,8 @@ Partial Public Class ClsPrtput
                         sUpdateSql += ",J101907 =  " & dr("tb2_J0019").ToString()
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    sUpdateSql = sUpdateSql.Substring(0, nullPos) & (sUpdateSql.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The key comes from the joined tb1 row, so each statement changes only the
                     ' record that produced the row. Rows for other categories of the same record
                     ' fill separate columns, so their order does not matter. Two rows with the

@@ -240,6 +240,7 @@ Partial Public Class ClsPrtput
                         cmd2 += ",J201007 =  " & "'" + reader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
+                    Dim nullPos As Integer = cmd2.Length
                     ' J0011 fills group J2011; each block below follows the same pattern, with
                     ' J001n going to J201n.
                     If reader("tb2_DIV") = 10 Then
@@ -440,6 +441,8 @@ Partial Public Class ClsPrtput
                         cmd2 = cmd2 + ",J201907 =  " + reader("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    cmd2 = cmd2.Substring(0, nullPos) & (cmd2.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The key is the row's own NENDO, TCD and HCD, so each UPDATE changes only the
                     ' JISYFINP2 row this joined row came from. A JISYFINP2 row can be updated up
                     ' to seven times, once per DIV, and each update fills a different slot. If tb2

@@ -211,6 +211,7 @@ Partial Public Class ClsPrtput
                     If dr("tb2_DIV") = 25 Then
                         win_sql += ",J301007 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
+                    Dim nullPos As Integer = win_sql.Length
                     ' From here on, J0011 to J0019 are appended without quotes, so they are
                     ' written as numeric literals in the J3011xx to J3019xx columns. J0016 is
                     ' never read, so the J3016xx columns are never set here.
@@ -391,6 +392,8 @@ Partial Public Class ClsPrtput
                         win_sql += ",J301907 =  " & dr("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    win_sql = win_sql.Substring(0, nullPos) & (win_sql.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The WHERE clause uses the keys of the row just read. Every JISYFINP3 row
                     ' with that NENDO, TCD and HCD gets these columns, not only the row that was
                     ' joined.

@@ -216,6 +216,7 @@ Partial Public Class ClsPrtput
                     If dr("tb2_DIV") = 34 Then
                         moto += ",J401007 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
+                    Dim nullPos As Integer = moto.Length
                     ' Source and target groups line up by digit: J0011 goes to J4011xx, J0012 to
                     ' J4012xx, and so on through J0019 to J4019xx. J0016 is not read, so the
                     ' J4016xx columns are left as they are. The _計 slot 08 and the その他 slots 09 to
@@ -388,6 +389,8 @@ Partial Public Class ClsPrtput
                     If dr("tb2_DIV") = 34 Then
                         moto += ",J401907 =  " & dr("tb2_J0019").ToString()
                     End If
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    moto = moto.Substring(0, nullPos) & (moto.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The row is located by its own NENDO, TCD and HCD, so each statement touches
                     ' only the ledger row it came from. Up to seven reader rows, one per DIV,
                     ' update the same ledger row, and each fills its own slot. If two joined rows
