@@ -239,6 +239,7 @@ Partial Public Class ClsPrtput
                         up_sqlst &= ",J101007 =  " & "'" & reader("tb2_J0010").ToString.Replace("'", "''") & "'"
                     End If
 
+                    Dim nullPos As Integer = up_sqlst.Length
                     ' Each group below repeats the same seven-way choice for one source column.
                     ' When a source column is added or a category number changes, the matching
                     ' branch must be added or changed in every group. Otherwise that column is
@@ -454,6 +455,8 @@ Partial Public Class ClsPrtput
 
 
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    up_sqlst = up_sqlst.Substring(0, nullPos) & (up_sqlst.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The update targets the row the values were joined from, using its own NENDO,
                     ' TCD and HCD rather than the filter fields. NENDO is quoted with doubled
                     ' single quotes, while TCD and HCD are inserted as bare values.

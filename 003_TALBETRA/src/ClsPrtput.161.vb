@@ -224,9 +224,10 @@ Partial Public Class ClsPrtput
                     If dr("tb2_DIV") = 15 Then SQL += ",J201006 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     If dr("tb2_DIV") = 16 Then SQL += ",J201007 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
 
+                    Dim nullPos As Integer = SQL.Length
                     ' J0011..J0019 are written unquoted, so they must hold numeric text. A
-                    ' DBNull turns into empty text and leaves nothing after "=", which makes
-                    ' the statement fail.
+                    ' DBNull turns into empty text, and that assignment is given NULL before
+                    ' the WHERE clause is added.
                     If dr("tb2_DIV") = 10 Then SQL += ",J201101 =  " + dr("tb2_J0011").ToString
                     If dr("tb2_DIV") = 11 Then SQL += ",J201102 =  " + dr("tb2_J0011").ToString
                     If dr("tb2_DIV") = 12 Then SQL += ",J201103 =  " + dr("tb2_J0011").ToString
@@ -300,6 +301,8 @@ Partial Public Class ClsPrtput
                     If dr("tb2_DIV") = 15 Then SQL += ",J201906 =  " + dr("tb2_J0019").ToString
                     If dr("tb2_DIV") = 16 Then SQL += ",J201907 =  " + dr("tb2_J0019").ToString
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    SQL = SQL.Substring(0, nullPos) & (SQL.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     'KEY
                     SQL += " where NENDO = '" & dr("tb1_NENDO") & "'" & " and TCD = " & dr("tb1_TCD") & " and HCD = " & dr("tb1_HCD") & ";"
 

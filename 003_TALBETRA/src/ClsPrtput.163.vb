@@ -224,6 +224,7 @@ Partial Public Class ClsPrtput
                         updSql += ",J401007 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
+                    Dim nullPos As Integer = updSql.Length
                     If dr("tb2_DIV") = 28 Then
                         updSql += ",J401101 =  " & dr("tb2_J0011").ToString
                     End If
@@ -400,6 +401,8 @@ Partial Public Class ClsPrtput
                         updSql += ",J401907 =  " & dr("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    updSql = updSql.Substring(0, nullPos) & (updSql.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     '終端
                     updSql += " where NENDO = " & "'" & dr("tb1_NENDO") & "'" & " and TCD = " & dr("tb1_TCD") & " and HCD = " & dr("tb1_HCD") & ";"
 
