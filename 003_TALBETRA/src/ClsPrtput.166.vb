@@ -256,11 +256,11 @@ Partial Public Class ClsPrtput
                     If MyReader2("tb2_DIV") = 13 Then sSql2 += ",J101013 =  " & "'" + Replace(MyReader2("tb2_J0010").ToString, "'", "''") + "'"
                     If MyReader2("tb2_DIV") = 14 Then sSql2 += ",J101014 =  " & "'" + Replace(MyReader2("tb2_J0010").ToString, "'", "''") + "'"
                     If MyReader2("tb2_DIV") = 15 Then sSql2 += ",J101015 =  " & "'" + Replace(MyReader2("tb2_J0010").ToString, "'", "''") + "'"
+                    Dim nullPos As Integer = sSql2.Length
                     ' From this group on, values are appended unquoted as numeric literals. A
-                    ' DBNull renders as an empty string and leaves "J1011xx =  ," in the
-                    ' statement, so these source columns must hold numbers for the update to
-                    ' parse. A value whose ToString uses a decimal comma would also break the
-                    ' literal.
+                    ' DBNull renders as an empty string, and that assignment is given NULL
+                    ' before the WHERE clause is added. A value whose ToString uses a decimal
+                    ' comma would break the literal.
                     If MyReader2("tb2_DIV") = 1 Then sSql2 += ",J101101 =  " & MyReader2("tb2_J0011").ToString
                     If MyReader2("tb2_DIV") = 2 Then sSql2 += ",J101102 =  " & MyReader2("tb2_J0011").ToString
                     If MyReader2("tb2_DIV") = 3 Then sSql2 += ",J101103 =  " & MyReader2("tb2_J0011").ToString
@@ -413,6 +413,8 @@ Partial Public Class ClsPrtput
                     If MyReader2("tb2_DIV") = 13 Then sSql2 += ",J116113 =  " & MyReader2("tb2_J0161").ToString
                     If MyReader2("tb2_DIV") = 14 Then sSql2 += ",J116114 =  " & MyReader2("tb2_J0161").ToString
                     If MyReader2("tb2_DIV") = 15 Then sSql2 += ",J116115 =  " & MyReader2("tb2_J0161").ToString
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    sSql2 = sSql2.Substring(0, nullPos) & (sSql2.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     'Where
                     sSql2 += " where" & _
                                           "" & " NENDO = '" & Replace(MyReader2("tb1_NENDO").ToString, "'", "''") & "'" & _

@@ -252,6 +252,7 @@ Partial Public Class ClsPrtput
                         SqlKousin += ",J301015 =  " & "'" + Replace(OdrData("tb2_J0010").ToString, "'", "''") + "'"
                     end if
 
+                    Dim nullPos As Integer = SqlKousin.Length
                     if( OdrData("tb2_DIV") = 31) then 
                         SqlKousin += ",J301101 =  " & OdrData("tb2_J0011").ToString
                     end if
@@ -626,6 +627,8 @@ Partial Public Class ClsPrtput
                     end if
 
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    SqlKousin = SqlKousin.Substring(0, nullPos) & (SqlKousin.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     SqlKousin +=    " where " &
                                     "NENDO = '" & Replace(OdrData("tb1_NENDO").ToString, "'", "''") & "'"      &
                                     " and TCD = " & OdrData("tb1_TCD") &

@@ -262,6 +262,7 @@ Partial Public Class ClsPrtput
                     End If
 
 
+                    Dim nullPos As Integer = strUpd.Length
                     If myReader.Item("tb2_DIV") = 46 Then
                         ' From J0011 on, the values are appended without quotes, so these columns
                         ' take numeric literals. Only the J4010 group above is written as quoted
@@ -636,6 +637,8 @@ Partial Public Class ClsPrtput
                         strUpd += ",J401915 =  " & myReader.Item("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    strUpd = strUpd.Substring(0, nullPos) & (strUpd.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' データセット 
                     strUpd += " where NENDO = " & "'" & Replace(myReader.Item("tb1_NENDO").ToString, "'", "''") & "'" & " and TCD = " & myReader.Item("tb1_TCD") & " and HCD = " & myReader.Item("tb1_HCD") & ";"
 
