@@ -267,9 +267,10 @@ Partial Public Class ClsPrtput
                         upSql += ",J101015 =  " & "'" + Replace(RS("tb2_J0010"), "'", "''") + "'"
                     End If
 
+                    Dim nullPos As Integer = upSql.Length
                     ' J0011 to J0019 are inserted through ToString without quotes, so their text
-                    ' must be a valid SQL number. A null value turns into an empty string and
-                    ' leaves an assignment with no right-hand side, and that statement fails.
+                    ' must be a valid SQL number. A null value turns into an empty string, and
+                    ' that assignment is given NULL before the WHERE clause is added.
                     If RS("tb2_DIV") = 1 Then
                         upSql += ",J101101 =  " & RS("tb2_J0011").ToString
                     End If
@@ -697,6 +698,8 @@ Partial Public Class ClsPrtput
                         upSql += ",J101915 =  " & RS("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    upSql = upSql.Substring(0, nullPos) & (upSql.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The key comes from the tb1 columns of the same joined row, so the statement
                     ' targets the input row the request row was matched to. TCD and HCD are
                     ' appended without quotes and must be numeric. The trailing semicolon matches

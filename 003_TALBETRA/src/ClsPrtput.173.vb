@@ -269,12 +269,12 @@ Partial Public Class ClsPrtput
                         wsql2 = wsql2 + (",J201015 =  " & "'" + wJ0010 + "'")
                     End If
 
+                    Dim nullPos As Integer = wsql2.Length
                     ' From here on, J0011 to J0019 are added as bare literals, so each must hold a
-                    ' non-null number. DBNull.ToString returns an empty string, which leaves
-                    ' nothing after the equals sign. The database then rejects the statement and
-                    ' the catch below raises it. & binds more loosely than +, but every operand is
-                    ' a String, so the result is plain concatenation. Example: DIV 16 writes J0011
-                    ' into J201101.
+                    ' number. DBNull.ToString returns an empty string, and that assignment is
+                    ' given NULL before the WHERE clause is added. & binds more loosely than +,
+                    ' but every operand is a String, so the result is plain concatenation.
+                    ' Example: DIV 16 writes J0011 into J201101.
                     If dr("tb2_DIV") = 16 Then
                         wsql2 = wsql2 + ",J201101 =  " & dr("tb2_J0011").ToString
                     End If
@@ -697,6 +697,8 @@ Partial Public Class ClsPrtput
                         wsql2 = wsql2 + ",J201915 =  " & dr("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    wsql2 = wsql2.Substring(0, nullPos) & (wsql2.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The WHERE clause uses the full key of the joined row: NENDO, TCD and HCD.
                     ' Each statement therefore touches only the row this join result came from.
                     ' TCD and HCD are inserted unquoted, so they must render as numbers.

@@ -260,6 +260,7 @@ Partial Public Class ClsPrtput
                         str更改後 += ",J301015" & " =  " & "'" + Replace(dataReader.Item("tb2_J0010").ToString, "'", "''") + "'"
                     End If
 
+                    Dim nullPos As Integer = str更改後.Length
                     ' From here on the values are written without quotes, so J0011 to J0019 must
                     ' render as numeric text. Only J0010 above is quoted and has its single quotes
                     ' doubled.
@@ -636,6 +637,8 @@ Partial Public Class ClsPrtput
                         str更改後 = str更改後 & ",J301915" & " =  " & dataReader.Item("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    str更改後 = str更改後.Substring(0, nullPos) & (str更改後.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The WHERE uses the key of the tb1 row the figures were joined to, so the
                     ' update reaches only the rows whose NENDO, TCD and HCD all match.
                     str更改後 = str更改後 & " where NENDO = '" & Replace(dataReader.Item("tb1_NENDO").ToString, "'", "''") & "'"

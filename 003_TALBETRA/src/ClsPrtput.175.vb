@@ -256,10 +256,10 @@ Partial Public Class ClsPrtput
                         SQLstr2 += ",J401015 =  " & "'" + Replace(objDr("tb2_J0010").ToString, "'", "''") + "'"
                     End If
 
+                    Dim nullPos As Integer = SQLstr2.Length
                     ' J0011 through J0019 are appended as their raw ToString text. Each must
                     ' therefore render as a valid SQL literal. A database null turns into empty
-                    ' text, which leaves nothing after "=". That UPDATE then fails, and the
-                    ' exception ends the loop.
+                    ' text, and that assignment is given NULL before the WHERE clause is added.
                     If objDr("tb2_DIV") = 46 Then
                         ' Example: DIV 46 writes J0011 into J401101, and DIV 60 writes it into
                         ' J401115.
@@ -641,6 +641,8 @@ Partial Public Class ClsPrtput
                         SQLstr2 += ",J401915 =  " & objDr("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    SQLstr2 = SQLstr2.Substring(0, nullPos) & (SQLstr2.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The WHERE clause uses the tb1 key of the current joined row, so the values
                     ' land on the same record the join paired them with. NENDO is quoted with
                     ' doubled quotes.
