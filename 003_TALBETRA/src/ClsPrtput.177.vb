@@ -287,6 +287,7 @@ Partial Public Class ClsPrtput
                         UpSQL = UpSQL + ",J101015 =  " + "'" + Replace(dataReader("tb2_J0010").ToString, "'", "''") + "'"
                     End If
 
+                    Dim nullPos As Integer = UpSQL.Length
                     ' Groups 1 to 9 are added without quotes. The text ToString gives for the
                     ' value is placed into the statement exactly as it is, so the target columns
                     ' receive a bare literal. Example: DIV 4 with J0011 of 250 adds ",J101104 =
@@ -705,6 +706,8 @@ Partial Public Class ClsPrtput
                         UpSQL = UpSQL + ",J101915 =  " + dataReader("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    UpSQL = UpSQL.Substring(0, nullPos) & (UpSQL.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The key comes from the tb1 side of the joined row, so the UPDATE writes back
                     ' to the JISYFINP1 rows with the NENDO, TCD and HCD that were read. If several
                     ' rows share that triple, all of them receive the same values. NENDO is quoted

@@ -261,6 +261,7 @@ Partial Public Class ClsPrtput
                         KATAI1 += ",J401015 =  " & "'" + Replace(dw1.Item("tb2_J0010").ToString(), "'", "''") + "'"
                     End If
 
+                    Dim nullPos As Integer = KATAI1.Length
                     ' From here on, groups 1 to 5 and 7 to 9 insert the field's text form without
                     ' quotes. The value's ToString output becomes the SQL literal as is.
                     If dw1.Item("tb2_DIV") = 46 Then
@@ -633,6 +634,8 @@ Partial Public Class ClsPrtput
                         KATAI1 += ",J401915 =  " & dw1.Item("tb2_J0019").ToString()
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    KATAI1 = KATAI1.Substring(0, nullPos) & (KATAI1.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The WHERE clause uses the key of the tb1 row joined to this detail row, so
                     ' the update hits the same row the join matched. NENDO is quoted with embedded
                     ' quotes doubled, while TCD and HCD are inserted bare and must render as
