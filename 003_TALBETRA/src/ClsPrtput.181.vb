@@ -241,10 +241,11 @@ Partial Public Class ClsPrtput
                         sSQL += ",J101009 =  " & "'" + Replace(H.Item("tb2_J0010").ToString, "'", "''") + "'"
                     End If
 
+                    Dim nullPos As Integer = sSQL.Length
                     ' From here J0011 to J0019 are spliced in without quotes or escaping, so each
-                    ' must be a non-null value whose text form the database reads as a number. A
-                    ' null value would leave an assignment with nothing after the equals sign, and
-                    ' the UPDATE would then fail.
+                    ' value's text form must be one the database reads as a number. A null value
+                    ' gives an empty string, and that assignment is given NULL before the WHERE
+                    ' clause is added.
                     If H.Item("tb2_DIV") = 1 Then
                         sSQL = sSQL & ",J101101 =  " & H.Item("tb2_J0011").ToString
                     End If
@@ -497,6 +498,8 @@ Partial Public Class ClsPrtput
                         sSQL = sSQL & ",J101909 =  " & H.Item("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    sSQL = sSQL.Substring(0, nullPos) & (sSQL.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The WHERE clause uses the full NENDO, TCD, HCD key of the joined row, so
                     ' each statement targets only the row the join paired. TCD and HCD go in
                     ' unquoted and must be numeric.

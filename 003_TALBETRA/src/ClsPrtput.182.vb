@@ -240,6 +240,7 @@ Partial Public Class ClsPrtput
                     If rd("tb2_DIV") = 17 Then upd += ",J201008 =  " & "'" + Replace(rd("tb2_J0010").ToString, "'", "''") + "'"
                     If rd("tb2_DIV") = 18 Then upd += ",J201009 =  " & "'" + Replace(rd("tb2_J0010").ToString, "'", "''") + "'"
 
+                    Dim nullPos As Integer = upd.Length
                     ' From here on, the values are put into the SQL without quotes, so J0011 to
                     ' J0019 must read as numeric SQL literals. For example, DIV 13 with J0014 = 5
                     ' adds ",J201404 =  5".
@@ -333,6 +334,8 @@ Partial Public Class ClsPrtput
                     If rd("tb2_DIV") = 17 Then upd = upd & ",J201908 =  " & rd("tb2_J0019").ToString
                     If rd("tb2_DIV") = 18 Then upd = upd & ",J201909 =  " & rd("tb2_J0019").ToString
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    upd = upd.Substring(0, nullPos) & (upd.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' TCD and HCD come from the row just read and are written without quotes, the
                     ' same way they were joined.
                     upd += " where NENDO = '" & Replace(rd("tb1_NENDO").ToString, "'", "''") & "'" & " and TCD = " & rd("tb1_TCD") & " and HCD = " & rd("tb1_HCD") & ";"

@@ -204,6 +204,7 @@ Partial Public Class ClsPrtput
                         sql2 += ",J301009 =  " & "'" + ODR("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
+                    Dim nullPos As Integer = sql2.Length
                     If ODR("tb2_DIV") = 19 Then
                         sql2 += ",J301101 =  " & ODR("tb2_J0011").ToString
                     End If
@@ -428,6 +429,8 @@ Partial Public Class ClsPrtput
                         sql2 += ",J301909 =  " & ODR("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    sql2 = sql2.Substring(0, nullPos) & (sql2.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     sql2 += " where NENDO = '" & ODR("tb1_NENDO") & "'" & " and TCD = " & ODR("tb1_TCD") & " and HCD = " & ODR("tb1_HCD") & ";"
                     db.ExecuteSql(sql2, -1)
                 Loop

@@ -222,6 +222,7 @@ Partial Public Class ClsPrtput
                     If dr.Item("tb2_DIV") = 36 Then
                         sql += ",J401009 =  " & "'" + Replace(dr.Item("tb2_J0010").ToString, "'", "''") + "'"
                     End If
+                    Dim nullPos As Integer = sql.Length
                     ' From the J0011 group on, the value is written without quotes, as a numeric
                     ' literal. Only the J0010 group is quoted as text.
                     If dr.Item("tb2_DIV") = 28 Then
@@ -442,6 +443,8 @@ Partial Public Class ClsPrtput
                     If dr.Item("tb2_DIV") = 36 Then
                         sql += ",J401909 =  " & dr.Item("tb2_J0019").ToString
                     End If
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    sql = sql.Substring(0, nullPos) & (sql.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The row is located by its own tb1 keys, so each UPDATE only touches the tb1
                     ' row that produced it. TCD and HCD are appended unquoted, so they are
                     ' compared as numbers.
