@@ -251,10 +251,10 @@ Partial Public Class ClsPrtput
                         sql = sql + ",J101009 =  " + "'" + Replace(rs("tb2_J0010").ToString(), "'", "''") + "'"
                     End If
 
+                    Dim nullPos As Integer = sql.Length
                     ' J0011 to J0019 are pasted in unquoted through ToString, so each must render
-                    ' as an SQL numeric literal. A null value renders as an empty string and
-                    ' leaves a bare "J1011nn = ," in the statement. The UPDATE then fails, and the
-                    ' method ends with an exception.
+                    ' as an SQL numeric literal. A null value renders as an empty string, and
+                    ' that assignment is given NULL before the WHERE clause is added.
                     If rs("tb2_DIV") = 1 Then
                         sql = sql + ",J101101 =  " + rs("tb2_J0011").ToString
                     End If
@@ -511,6 +511,8 @@ Partial Public Class ClsPrtput
                         sql = sql + ",J101909 =  " + rs("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    sql = sql.Substring(0, nullPos) & (sql.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The target row is located by the NENDO, TCD and HCD read back from tb1, not
                     ' by the filter values. Each HCD under the same year and TCD therefore gets
                     ' its own UPDATE. NENDO is written as quoted, escaped text, while TCD and HCD

@@ -221,6 +221,7 @@ Partial Public Class ClsPrtput
                     If cls1.Item("tb2_DIV") = 17 Then kisql = kisql & ",J201008 =  " & "'" + Replace(cls1.Item("tb2_J0010").ToString, "'", "''") + "'"
                     If cls1.Item("tb2_DIV") = 18 Then kisql = kisql & ",J201009 =  " & "'" + Replace(cls1.Item("tb2_J0010").ToString, "'", "''") + "'"
 
+                    Dim nullPos As Integer = kisql.Length
                     ' J0011 to J0019 are written without quotes, so their text must already be a
                     ' valid numeric SQL literal. The slot rule is the same as for J0010: DIV 13
                     ' with J0011 sets J201104.
@@ -314,6 +315,8 @@ Partial Public Class ClsPrtput
                     If cls1.Item("tb2_DIV") = 17 Then kisql = kisql & ",J201908 =  " & cls1.Item("tb2_J0019").ToString
                     If cls1.Item("tb2_DIV") = 18 Then kisql = kisql & ",J201909 =  " & cls1.Item("tb2_J0019").ToString
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    kisql = kisql.Substring(0, nullPos) & (kisql.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The key comes from the tb1 values of the same row, so the update lands on
                     ' the record that was joined. NENDO is quoted here, while TCD and HCD are not.
                     kisql = kisql & " where NENDO = '" & cls1.Item("tb1_NENDO") & "'" & " and TCD = " & cls1.Item("tb1_TCD") & " and HCD = " & cls1.Item("tb1_HCD") & ";"

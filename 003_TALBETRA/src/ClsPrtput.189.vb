@@ -231,6 +231,7 @@ Partial Public Class ClsPrtput
                         strUpdate += ",J301009 =  " & "'" + Replace(dr("tb2_J0010").ToString, "'", "''") + "'"
                     End If
 
+                    Dim nullPos As Integer = strUpdate.Length
                     ' Group 11 follows the same DIV to item mapping as group 10. DIV 19 writes
                     ' J301101 and DIV 27 writes J301109.
                     If dr("tb2_DIV") = 19 Then '01
@@ -463,6 +464,8 @@ Partial Public Class ClsPrtput
                     End If
 
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    strUpdate = strUpdate.Substring(0, nullPos) & (strUpdate.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The target row is found by the same NENDO, TCD and HCD the join used. TCD
                     ' and HCD are taken from the reader and put in unquoted, so they have to be
                     ' numeric.

@@ -237,10 +237,11 @@ Partial Public Class ClsPrtput
                         sSetSqlString += ",J401009 =  " & "'" + myReader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
+                    Dim nullPos As Integer = sSetSqlString.Length
                     ' From here on, values go in without quotes, so tb2 columns J0011 to J0019
-                    ' must hold plain numbers. A null value would leave nothing after the equals
-                    ' sign. The source column keeps its last digits: for example, DIV 31 with
-                    ' J0014 becomes J401404.
+                    ' must hold plain numbers or NULL; an empty assignment is given NULL before
+                    ' the WHERE clause is added. The source column keeps its last digits: for
+                    ' example, DIV 31 with J0014 becomes J401404.
                     If (myReader("tb2_DIV") = 28) Then
                         sSetSqlString += ",J401101 =  " & myReader("tb2_J0011").ToString
                     End If
@@ -466,6 +467,8 @@ Partial Public Class ClsPrtput
                         sSetSqlString += ",J401909 =  " & myReader("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    sSetSqlString = sSetSqlString.Substring(0, nullPos) & (sSetSqlString.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The update keys on the same NENDO, TCD and HCD that joined this row, so it
                     ' writes back to the matching work table row. If two joined rows share a key
                     ' and a DIV, the later one overwrites the earlier. ORDER BY DIV alone does not
