@@ -245,9 +245,10 @@ Partial Public Class ClsPrtput
                         strSQL2 += ",J201009 =  " & "'" + drJS6("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
+                    Dim nullPos As Integer = strSQL2.Length
                     ' From here on the values go in without quotes, so J0011 to J0019 must read as
-                    ' SQL literals. A null source value turns into empty text and leaves the
-                    ' assignment with no operand. The statement then fails and the method throws.
+                    ' SQL literals. A null source value turns into empty text, and that
+                    ' assignment is given NULL before the WHERE clause is added.
                     If drJS6("tb2_DIV") = 10 Then
                         strSQL2 += ",J201101 =  " & drJS6("tb2_J0011").ToString
                     End If
@@ -500,6 +501,8 @@ Partial Public Class ClsPrtput
                         strSQL2 += ",J201909 =  " & drJS6("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    strSQL2 = strSQL2.Substring(0, nullPos) & (strSQL2.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The target record is found by the same three keys the join used, so each
                     ' source row updates only the records it was joined to. Several DIV rows for
                     ' one key each run their own UPDATE on that record. Each touches a different

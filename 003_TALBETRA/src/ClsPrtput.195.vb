@@ -238,6 +238,7 @@ Partial Public Class ClsPrtput
                         sql2 += ",J301009 =  " & "'" + Replace(dr1("tb2_J0010").ToString(), "'", "''") + "'"
                     End If
 
+                    Dim nullPos As Integer = sql2.Length
                     If dr1("tb2_DIV") = 19 Then
                         ' From here on the copied values are placed into the statement without
                         ' quotes. They go in as numeric literals, as ToString renders them.
@@ -463,6 +464,8 @@ Partial Public Class ClsPrtput
                     If dr1("tb2_DIV") = 27 Then
                         sql2 += ",J301909 =  " & dr1("tb2_J0019").ToString()
                     End If
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    sql2 = sql2.Substring(0, nullPos) & (sql2.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The WHERE clause repeats the key of the joined tb1 record. Each statement
                     ' therefore touches only that record. TCD and HCD are inserted unquoted as
                     ' numbers, and NENDO is quoted with its quotes doubled.

@@ -253,9 +253,11 @@ Partial Public Class ClsPrtput
                         strUPDATE += ",J101009 =  " & "'" + Replace(dr("tb2_J0010").ToString, "'", "''") + "'"
                     End If
 
+                    Dim nullPos As Integer = strUPDATE.Length
                     ' From J0011 onward the value's text goes into the statement without quotes.
                     ' These fields have to hold something the database reads as a bare literal,
-                    ' such as a number; an empty value leaves nothing after the equals sign.
+                    ' such as a number; an empty value is given NULL before the WHERE clause is
+                    ' added.
                     If dr("tb2_DIV") = 1 Then
                         strUPDATE += ",J101101 =  " & dr("tb2_J0011").ToString
                     End If
@@ -508,6 +510,8 @@ Partial Public Class ClsPrtput
                         strUPDATE += ",J101909 =  " & dr("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    strUPDATE = strUPDATE.Substring(0, nullPos) & (strUPDATE.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The key comes from the tb1 side of the joined row, so each UPDATE hits the
                     ' same JISYFINP1 row the figures were joined to. Several source rows with
                     ' different DIV values for one key give several UPDATEs on that row, each

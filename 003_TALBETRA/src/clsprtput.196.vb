@@ -241,9 +241,11 @@ Partial Public Class ClsPrtput
                         strSql += ",J401009 =  " & "'" + SqlLiteralText(rs("tb2_J0010")) + "'"
                     End If
 
-                    ' Figures are appended without quotes, so J0011 to J0019 must hold non-null
-                    ' numeric values for the statement to parse. This group and the ones below
-                    ' follow the same DIV-to-suffix rule as the text column.
+                    Dim nullPos As Integer = strSql.Length
+                    ' Figures are appended without quotes, so J0011 to J0019 must hold numeric
+                    ' values or NULL; an empty one is given NULL before the WHERE clause is
+                    ' added. This group and the ones below follow the same DIV-to-suffix rule as
+                    ' the text column.
                     If rs("tb2_DIV") = 28 Then
                         strSql += ",J401101 =  " & rs("tb2_J0011").ToString
                     End If
@@ -469,6 +471,8 @@ Partial Public Class ClsPrtput
                     End If
 
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    strSql = strSql.Substring(0, nullPos) & (strSql.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The key is taken from the joined row, so one JISYFINP4 row gets one UPDATE
                     ' per matching DIV and can end with up to nine suffixes filled. TCD and HCD
                     ' are numeric and go in unquoted.
