@@ -243,6 +243,7 @@ Partial Public Class ClsPrtput
                     If odr("tb2_DIV") = 18 Then
                         updSQL += ",J201009 =  " & "'" + odr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
+                    Dim nullPos As Integer = updSQL.Length
                     '車台数
                     If odr("tb2_DIV") = 10 Then
                         ' From here on the fields go in without quotes through ToString. Each
@@ -499,6 +500,8 @@ Partial Public Class ClsPrtput
                         updSQL += ",J201909 =  " & odr("tb2_J0019").ToString()
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    updSQL = updSQL.Substring(0, nullPos) & (updSQL.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' Each statement sets only the nine columns of one category, plus NENDO. Rows
                     ' with different DIVs for the same key therefore add to one JISYFINP2 row
                     ' across several UPDATEs instead of overwriting one another. The key is taken

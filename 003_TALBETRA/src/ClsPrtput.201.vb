@@ -219,6 +219,7 @@ Partial Public Class ClsPrtput
                     If dr("tb2_DIV") = 27 Then '工具・器具及び備品
                         UPDATE_Sql += ",J301009 =  " & "'" + Replace(dr("tb2_J0010").ToString, "'", "''") + "'"
                     End If
+                    Dim nullPos As Integer = UPDATE_Sql.Length
                     '期首(開始)現在高
                     If dr("tb2_DIV") = 19 Then '土地
                         ' The numeric values are inserted as the text produced by ToString, so the
@@ -451,6 +452,8 @@ Partial Public Class ClsPrtput
                         UPDATE_Sql += ",J301909 =  " & dr("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    UPDATE_Sql = UPDATE_Sql.Substring(0, nullPos) & (UPDATE_Sql.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     '更新キー
                     UPDATE_Sql += " where NENDO = " & "'" & Replace(dr("tb1_NENDO").ToString, "'", "''") & "'" & " and TCD = " & dr("tb1_TCD") & " and HCD = " & dr("tb1_HCD") & ";"
 

@@ -257,9 +257,10 @@ Partial Public Class ClsPrtput
                     End If
 
 
+                    Dim nullPos As Integer = sql2.Length
                     ' J0011 to J0019 are written unquoted, as numeric literals. A null value
-                    ' renders as empty text through ToString, leaving the assignment with no
-                    ' value. The statement then fails and the whole call throws.
+                    ' renders as empty text through ToString, and that assignment is given NULL
+                    ' before the WHERE clause is added.
                     If dr("tb2_DIV") = 1 Then
                         sql2 += ",J101101 =  " + dr("tb2_J0011").ToString
                     End If
@@ -521,6 +522,8 @@ Partial Public Class ClsPrtput
                         sql2 += ",J101909 =  " + dr("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    sql2 = sql2.Substring(0, nullPos) & (sql2.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The key comes from the joined row, so each UPDATE touches only the input
                     ' record for this NENDO, TCD and HCD. TCD and HCD are inserted unquoted and
                     ' must be numeric. One input record is updated once for each matching DIV. The
