@@ -296,10 +296,11 @@ Partial Public Class ClsPrtput
                                 + Replace(objJYP3ReadData.Item("tb2_J0010").ToString(), "'", "''") _
                                 + "'"         '内容
                     End If
+                    Dim nullPos As Integer = strSQL2.Length
                     ' From here on, the figures J0011 to J0019 go in with no quotes and no
                     ' escaping, so each must turn into text that reads as a numeric literal. A
-                    ' null figure becomes an empty string and leaves nothing after the equals
-                    ' sign. That statement then fails, and the Catch below rethrows the error.
+                    ' null figure becomes an empty string, and that assignment is given NULL
+                    ' before the WHERE clause is added.
                     If objJYP3ReadData.Item("tb2_DIV") = 31 Then
                         strSQL2 &= ",J301101 = " _
                                 & " " _
@@ -661,6 +662,8 @@ Partial Public Class ClsPrtput
                                 + objJYP3ReadData.Item("tb2_J0019").ToString()         '内容
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    strSQL2 = strSQL2.Substring(0, nullPos) & (strSQL2.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     '20170110 更新条件にNENDO追加  条件にTCD追加
                     strSQL2 &= " where NENDO = '" _
                              & Replace(objJYP3ReadData.Item("tb1_NENDO").ToString(), "'", "''") _
