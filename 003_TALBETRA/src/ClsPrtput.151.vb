@@ -209,12 +209,13 @@ Partial Public Class ClsPrtput
                     If dr!tb2_DIV = 34 Then
                         sqlcmd += ",J401007 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
+                    Dim nullPos As Integer = sqlcmd.Length
                     ' The middle digits of each target follow its source category: J0011 goes to
                     ' J4011xx, J0012 to J4012xx, and so on. There is no J0016, so J0017 follows
                     ' J0015 and fills J4017xx.
                     If dr!tb2_DIV = 28 Then
-                        ' A database null turns into empty text here, which leaves nothing after
-                        ' the equals sign. The UPDATE then fails and comes back as an exception.
+                        ' A database null turns into empty text here, and that assignment is
+                        ' given NULL before the WHERE clause is added.
                         sqlcmd += ",J401101 =  " + dr!tb2_J0011.ToString
                     End If
                     If dr!tb2_DIV = 29 Then
@@ -382,6 +383,8 @@ Partial Public Class ClsPrtput
                     If dr!tb2_DIV = 34 Then
                         sqlcmd += ",J401907 =  " + dr!tb2_J0019.ToString
                     End If
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    sqlcmd = sqlcmd.Substring(0, nullPos) & (sqlcmd.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' データが既に存在していたら、UPDATEを実行する 
                     sqlcmd += " where NENDO = '" & dr("tb1_NENDO") & "'" & " and TCD = " & dr("tb1_TCD") & " and HCD = " & dr("tb1_HCD") & ";"
                     ' The WHERE uses the key of the tb1 row just read, so only that JISYFINP4 row
