@@ -224,6 +224,7 @@ Partial Public Class ClsPrtput
                         strUpdate += ",J301007 =  " & "'" + weReader.Item("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
+                    Dim nullPos As Integer = strUpdate.Length
                     ' Block J3011nn takes J0011. Each following block J30xxnn takes source column
                     ' J00xx with the same xx. There is no block for 16, so J3016nn is never
                     ' written.
@@ -403,6 +404,8 @@ Partial Public Class ClsPrtput
                         strUpdate += ",J301907 =  " + "" + weReader.Item("tb2_J0019").ToString + ""
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    strUpdate = strUpdate.Substring(0, nullPos) & (strUpdate.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' All three key columns are matched, so only the joined JISYFINP3 row changes.
                     ' TCD and HCD go in unquoted and must be numeric.
                     strUpdate += " where NENDO = '" & weReader.Item("tb1_NENDO") & "'" & " and TCD = " & weReader.Item("tb1_TCD") & " and HCD = " & weReader.Item("tb1_HCD") & ";"
