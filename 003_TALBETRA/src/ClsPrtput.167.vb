@@ -286,6 +286,7 @@ Partial Public Class ClsPrtput
                         w更新前 += ",J201015 =  " & "'" & Replace(OdbcDataReader2("tb2_J0010").ToString(), "'", "''") & "'"
                     End If
 
+                    Dim nullPos As Integer = w更新前.Length
                     ' Each block of fifteen copies one source column into one target group by the
                     ' DIV minus 15 rule. J0011 goes to J2011xx, J0012 to J2012xx, and so on up to
                     ' J0019 to J2019xx, with J0161 going to J2161xx. A new source column needs
@@ -749,6 +750,8 @@ Partial Public Class ClsPrtput
                     If OdbcDataReader2("tb2_DIV") = 30 Then
                         w更新前 += ",J216115 = " & " " & OdbcDataReader2("tb2_J0161").ToString()
                     End If
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    w更新前 = w更新前.Substring(0, nullPos) & (w更新前.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The update targets the one tb1 row named by the join keys read from this
                     ' same joined row. NENDO is quoted with quotes doubled. TCD and HCD are
                     ' inserted unquoted as their text form.
