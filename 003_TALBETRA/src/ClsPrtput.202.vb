@@ -268,6 +268,7 @@ Partial Public Class ClsPrtput
                     If dw("tb2_DIV") = 36 Then
                         sqlStr += ",J401009 =  " & ToSqlLiteral2(dw("tb2_J0010"))
                     End If
+                    Dim nullPos As Integer = sqlStr.Length
                     ' From here on the source values are appended with ToString and no quotes, so
                     ' J0011 to J0019 are written as numeric literals and need to hold numbers.
                     If dw("tb2_DIV") = 28 Then
@@ -488,6 +489,8 @@ Partial Public Class ClsPrtput
                         sqlStr += ",J401909 =  " + dw("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    sqlStr = sqlStr.Substring(0, nullPos) & (sqlStr.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The WHERE uses the same three keys as the join, so the UPDATE hits exactly
                     ' the tb1 record this row came from. Rows for different DIVs on one record set
                     ' different slot columns and do not overwrite each other.
