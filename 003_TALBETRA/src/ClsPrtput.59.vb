@@ -249,6 +249,7 @@ Partial Public Class ClsPrtput
                         sqlstrupdate += ",J101009 =  " & "'" & Replace(rs("tb2_J0010").ToString, "'", "''") & "'"
                     End If
 
+                    Dim nullPos As Integer = sqlstrupdate.Length
                     If rs("tb2_DIV") = 1 Then
                         ' The value's ToString output becomes the SQL literal exactly as it
                         ' stands, so it has to be in a form the database reads as a number.
@@ -503,6 +504,8 @@ Partial Public Class ClsPrtput
                         sqlstrupdate += ",J101909 =  " & rs("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    sqlstrupdate = sqlstrupdate.Substring(0, nullPos) & (sqlstrupdate.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The key comes from the tb1 row just read, so each update targets exactly
                     ' that NENDO, TCD and HCD row. TCD and HCD are inserted unquoted.
                     sqlstrupdate += " where NENDO = '" & Replace(rs("tb1_NENDO").ToString, "'", "''") & "'" _

@@ -254,6 +254,7 @@ Partial Public Class ClsPrtput
                         strSQL2 += ",J201009 =  " & QuoteSqlText(ODR("tb2_J0010"))
                     End If
 
+                    Dim nullPos As Integer = strSQL2.Length
                     ' From J0011 onward the values are appended without quotes. Each value must
                     ' therefore render as a valid numeric literal, and only J0010 goes through
                     ' QuoteSqlText.
@@ -589,6 +590,8 @@ Partial Public Class ClsPrtput
                         strSQL2 += ",J201909 =  " & ODR("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    strSQL2 = strSQL2.Substring(0, nullPos) & (strSQL2.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' NENDO, TCD and HCD identify the single summary row the joined source row
                     ' came from. TCD and HCD are appended unquoted, so they must be numeric. If
                     ' several source rows share a key and a division, each one writes the same

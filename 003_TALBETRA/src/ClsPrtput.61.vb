@@ -243,6 +243,7 @@ Partial Public Class ClsPrtput
                         strSQL += ",J301009 =  " & "'" + Replace(rcd("tb2_J0010").ToString, "'", "''") + "'"
                     End If
 
+                    Dim nullPos As Integer = strSQL.Length
                     ' The source field's last digits choose the column group: tb2_J0011 feeds
                     ' J3011xx, tb2_J0012 feeds J3012xx, and so on up to tb2_J0019 feeding J3019xx.
                     ' There is no J0016 group. These values are appended without quotes, so they
@@ -471,6 +472,8 @@ Partial Public Class ClsPrtput
                         strSQL += ",J301909 =  " & rcd("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    strSQL = strSQL.Substring(0, nullPos) & (strSQL.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The key comes from tb1, which the join makes equal to tb2's key. Each UPDATE
                     ' therefore targets the JISYFINP3 rows with the same year, TCD and HCD as the
                     ' row just read.
