@@ -286,6 +286,7 @@ Partial Public Class ClsPrtput
                         sql += ",J101009 =  " & "'" + MyOdbcDR("tb2_J0010").ToString.Replace("'", "''") + "'"
 
                     End If
+                    Dim nullPos As Integer = sql.Length
                     '------------------------------------------------------------------------------------------------------
                     If MyOdbcDR("tb2_DIV") = 1 Then
                         '-- 受水量(人口以上
@@ -703,6 +704,8 @@ Partial Public Class ClsPrtput
                         sql += ",J101909 =  " & MyOdbcDR("tb2_J0019").ToString
 
                     End If
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    sql = sql.Substring(0, nullPos) & (sql.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     '------------------------------------------------------------------------------------------------------
                     sql += " where NENDO = '" & MyOdbcDR("tb1_NENDO") & "'" &
                            " and TCD = " & MyOdbcDR("tb1_TCD") &

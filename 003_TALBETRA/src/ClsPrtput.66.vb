@@ -230,6 +230,7 @@ Partial Public Class ClsPrtput
                         WRK_SQL += ",J201009 =  " & "'" + udtReader2("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
+                    Dim nullPos As Integer = WRK_SQL.Length
                     If udtReader2("tb2_DIV") = 10 Then
                         WRK_SQL = WRK_SQL & ",J201101 =  " & udtReader2("tb2_J0011").ToString
                     End If
@@ -554,6 +555,8 @@ Partial Public Class ClsPrtput
                         WRK_SQL = WRK_SQL & ",J201909 =  " & udtReader2("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    WRK_SQL = WRK_SQL.Substring(0, nullPos) & (WRK_SQL.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     WRK_SQL = WRK_SQL & " where NENDO = " & "'" & udtReader2("tb1_NENDO") & "'" & _
                              " and TCD = " & udtReader2("tb1_TCD") & _
                              " and HCD = " & udtReader2("tb1_HCD") & ";"

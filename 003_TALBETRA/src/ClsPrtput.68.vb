@@ -220,8 +220,9 @@ Partial Public Class ClsPrtput
                     If dr("tb2_DIV") = 35 Then SQL2 += ",J401008 =  " & "'" & dr("tb2_J0010").ToString.Replace("'", "''") & "'"
                     If dr("tb2_DIV") = 36 Then SQL2 += ",J401009 =  " & "'" & dr("tb2_J0010").ToString.Replace("'", "''") & "'"
 
+                    Dim nullPos As Integer = SQL2.Length
                     ' The counts from J0011 to J0019 are spliced in unquoted. They must therefore
-                    ' be numeric and non-null in JISY08F21B for the statement to be valid.
+                    ' be numeric in JISY08F21B; a null one is given NULL before the WHERE clause is added.
                     If dr("tb2_DIV") = 28 Then SQL2 += ",J401101 =  " & dr("tb2_J0011").ToString
                     If dr("tb2_DIV") = 29 Then SQL2 += ",J401102 =  " & dr("tb2_J0011").ToString
                     If dr("tb2_DIV") = 30 Then SQL2 += ",J401103 =  " & dr("tb2_J0011").ToString
@@ -302,6 +303,8 @@ Partial Public Class ClsPrtput
                     If dr("tb2_DIV") = 35 Then SQL2 += ",J401908 =  " & dr("tb2_J0019").ToString
                     If dr("tb2_DIV") = 36 Then SQL2 += ",J401909 =  " & dr("tb2_J0019").ToString
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    SQL2 = SQL2.Substring(0, nullPos) & (SQL2.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The key comes from the joined row just read, so each UPDATE changes only the
                     ' JISYFINP4 row that produced it. TCD and HCD are spliced in unquoted.
                     SQL2 += _
