@@ -238,10 +238,10 @@ Partial Public Class ClsPrtput
                     If dr("tb2_DIV") = 9 Then
                         Upd_cmd += ",J101009 =  " & "'" & dr("tb2_J0010").ToString.Replace("'", "''") & "'"
                     End If
+                    Dim nullPos As Integer = Upd_cmd.Length
                     ' From here on the values are inserted unquoted, so each must render as a
                     ' numeric literal. A DBNull renders as an empty string and leaves that
-                    ' assignment without a value. The database then rejects the statement, and the
-                    ' error reaches the Catch below.
+                    ' assignment without a value, which is given NULL before the WHERE clause is added.
                     If dr("tb2_DIV") = 1 Then
                         Upd_cmd += ",J101101 =  " & dr("tb2_J0011").ToString
                     End If
@@ -485,6 +485,8 @@ Partial Public Class ClsPrtput
                     If dr("tb2_DIV") = 9 Then
                         Upd_cmd += ",J101909 =  " & dr("tb2_J0019").ToString
                     End If
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    Upd_cmd = Upd_cmd.Substring(0, nullPos) & (Upd_cmd.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' Targets only the tb1 row this source row was joined to, using the same three
                     ' key columns. NENDO is quoted again here. TCD and HCD are inserted exactly as
                     ' the reader returns them, so they must render as numbers.

@@ -211,6 +211,7 @@ Partial Public Class ClsPrtput
                     If rds("tb2_DIV") = 17 Then sqlud += ",J201008 =  " & "'" + rds("tb2_J0010").ToString.Replace("'", "''") + "'"
                     If rds("tb2_DIV") = 18 Then sqlud += ",J201009 =  " & "'" + rds("tb2_J0010").ToString.Replace("'", "''") + "'"
 
+                    Dim nullPos As Integer = sqlud.Length
                     If rds("tb2_DIV") = 10 Then sqlud &= ",J201101 =  " & rds("tb2_J0011").ToString()
                     If rds("tb2_DIV") = 11 Then sqlud &= ",J201102 =  " & rds("tb2_J0011").ToString()
                     If rds("tb2_DIV") = 12 Then sqlud &= ",J201103 =  " & rds("tb2_J0011").ToString()
@@ -301,6 +302,8 @@ Partial Public Class ClsPrtput
                     If rds("tb2_DIV") = 17 Then sqlud &= ",J201908 =  " & rds("tb2_J0019").ToString()
                     If rds("tb2_DIV") = 18 Then sqlud &= ",J201909 =  " & rds("tb2_J0019").ToString()
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    sqlud = sqlud.Substring(0, nullPos) & (sqlud.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     sqlud += " where NENDO = " & "'" & rds("tb1_NENDO") & "'" _
                         & " and TCD = " & rds("tb1_TCD") _
                         & " and HCD = " & rds("tb1_HCD") & ";"

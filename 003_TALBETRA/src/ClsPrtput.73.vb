@@ -239,9 +239,10 @@ Partial Public Class ClsPrtput
                         strSQL += ",J301009 =  " & "'" + MainDR("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
+                    Dim nullPos As Integer = strSQL.Length
                     ' From here on the values go in without quotes, so each must render as a SQL
-                    ' number. A NULL renders as empty text, which leaves the statement unparsable
-                    ' and ends the run with an exception.
+                    ' number. A NULL renders as empty text, and that assignment is given NULL
+                    ' before the WHERE clause is added.
                     If MainDR("tb2_DIV") = 19 Then
                         strSQL += ",J301101 =  " & MainDR("tb2_J0011").ToString
                     End If
@@ -468,6 +469,8 @@ Partial Public Class ClsPrtput
                         strSQL += ",J301909 =  " & MainDR("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    strSQL = strSQL.Substring(0, nullPos) & (strSQL.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The WHERE uses the same three keys as the join, so each UPDATE writes back
                     ' into the tb1 row it was read with. Different DIV values for one key fill
                     ' different columns of that one row. If the same key and DIV come back twice,

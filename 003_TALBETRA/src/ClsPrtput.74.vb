@@ -265,6 +265,7 @@ Partial Public Class ClsPrtput
                         '
                         strSQL_UPD = strSQL_UPD + (",J401009 =  " & "'" + OraReader.Item("tb2_J0010").ToString.Replace("'", "''") + "'")
                     End If
+                    Dim nullPos As Integer = strSQL_UPD.Length
                     '
                     If OraReader.Item("tb2_DIV") = 28 Then
                         ' Only J0010 is written as a quoted string with quotes doubled. J0011 to
@@ -504,6 +505,8 @@ Partial Public Class ClsPrtput
                     If OraReader.Item("tb2_DIV") = 36 Then
                         strSQL_UPD = strSQL_UPD & ",J401909 =  " & OraReader.Item("tb2_J0019").ToString
                     End If
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    strSQL_UPD = strSQL_UPD.Substring(0, nullPos) & (strSQL_UPD.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     '
                     strSQL_UPD = strSQL_UPD _
                                 + (" where NENDO = " & "'" & OraReader.Item("tb1_NENDO").ToString.Replace("'", "''") & "'" _
