@@ -256,8 +256,9 @@ Partial Public Class ClsPrtput
                         W_SqlU += ",J201009 =  " & "'" + Replace(READER("tb2_J0010").ToString, "'", "''") + "'"
                     End If
 
+                    Dim nullPos As Integer = W_SqlU.Length
                     ' J0011 to J0019 are spliced in unquoted. Each value's ToString must therefore
-                    ' yield a non-empty SQL numeric literal for the UPDATE to parse.
+                    ' yield a SQL numeric literal; an empty one (a null) is given NULL before the WHERE.
                     If READER("tb2_DIV") = 10 Then
                         W_SqlU += ",J201101 =  " & READER("tb2_J0011").ToString
                     End If
@@ -510,6 +511,8 @@ Partial Public Class ClsPrtput
                         W_SqlU += ",J201909 =  " & READER("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    W_SqlU = W_SqlU.Substring(0, nullPos) & (W_SqlU.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The WHERE clause uses the tb1 key values of the current row, not the
                     ' globals. The result is the same, since the SELECT already restricted tb1 to
                     ' the global year and prefecture. TCD and HCD are unquoted and so are compared

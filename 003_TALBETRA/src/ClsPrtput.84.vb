@@ -210,9 +210,10 @@ Partial Public Class ClsPrtput
                     If dr("tb2_DIV") = 26 Then sql2 += ",J301008 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     If dr("tb2_DIV") = 27 Then sql2 += ",J301009 =  " & "'" + dr("tb2_J0010").ToString.Replace("'", "''") + "'"
 
+                    Dim nullPos As Integer = sql2.Length
                     ' From here on, values are written unquoted. J0011 to J0019 must therefore
-                    ' hold values that read as SQL literals. An empty value would leave the
-                    ' assignment with no right-hand side, and the statement would fail.
+                    ' hold values that read as SQL literals. An empty value (a null) would leave the
+                    ' assignment with no right-hand side, so it is given NULL before the WHERE clause.
                     If dr("tb2_DIV") = 19 Then sql2 += ",J301101 =  " & dr("tb2_J0011").ToString
                     If dr("tb2_DIV") = 20 Then sql2 += ",J301102 =  " & dr("tb2_J0011").ToString
                     If dr("tb2_DIV") = 21 Then sql2 += ",J301103 =  " & dr("tb2_J0011").ToString
@@ -294,6 +295,8 @@ Partial Public Class ClsPrtput
                     If dr("tb2_DIV") = 27 Then sql2 += ",J301909 =  " & dr("tb2_J0019").ToString
 
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    sql2 = sql2.Substring(0, nullPos) & (sql2.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The WHERE clause repeats the row's own key. This limits the update to the
                     ' record that was joined, not every record of the year and prefecture.
                     sql2 += " where NENDO = '" & dr("tb1_NENDO").ToString.Replace("'", "''") & "'" & " and TCD = " & dr("tb1_TCD") & " and HCD = " & dr("tb1_HCD") & ";"

@@ -200,9 +200,9 @@ Partial Public Class ClsPrtput
                     ' J0016 source, so no J4016xx column is written.
                     If RS("tb2_DIV") = 28 Then
                         ' J0010 goes in as a quoted text literal. The other eight fields go in
-                        ' unquoted through ToString, so they must be non-null numbers. A DBNull
-                        ' renders as an empty string, which leaves an assignment with no value,
-                        ' and that UPDATE fails into the Catch.
+                        ' unquoted through ToString, so they must be numbers. A DBNull renders
+                        ' as an empty string, which leaves an assignment with no value; that
+                        ' assignment is given NULL before the WHERE clause is added.
                         LSSQL += ",J401001 =  " & "'" + RS("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
                     If RS("tb2_DIV") = 29 Then
@@ -230,6 +230,7 @@ Partial Public Class ClsPrtput
                         LSSQL += ",J401009 =  " & "'" + RS("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
+                    Dim nullPos As Integer = LSSQL.Length
                     If RS("tb2_DIV") = 28 Then
                         LSSQL += ",J401101 =  " & RS("tb2_J0011").ToString()
                     End If
@@ -454,6 +455,8 @@ Partial Public Class ClsPrtput
                         LSSQL += ",J401909 =  " & RS("tb2_J0019").ToString()
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    LSSQL = LSSQL.Substring(0, nullPos) & (LSSQL.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The WHERE reuses the key triple of the row just read, so the UPDATE lands on
                     ' the JISYFINP4 row that produced it. There is one UPDATE per joined row, so a
                     ' key that has all nine divisions is updated nine times, once for each
