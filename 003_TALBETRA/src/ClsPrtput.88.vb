@@ -280,10 +280,10 @@ Partial Public Class ClsPrtput : Inherits ClsComFunc
                         WS += ",J101009 =  " & "'" + Replace(OdrV("tb2_J0010").ToString(), "'", "''") + "'"
                     End If
 
-                    ' The counts J0011 to J0019 are appended unquoted, so each must be a non-null
-                    ' number for the statement to parse. A NULL renders as an empty string and
-                    ' leaves an assignment with no value, and the update raises through the catch
-                    ' below.
+                    Dim nullPos As Integer = WS.Length
+                    ' The counts J0011 to J0019 are appended unquoted, so each must be a
+                    ' number. A NULL renders as an empty string and leaves an assignment with no
+                    ' value, which is given NULL before the WHERE clause is added.
                     If OdrV("tb2_DIV") = 1 Then
                         WS += ",J101101 =  " & OdrV("tb2_J0011").ToString
                     End If
@@ -536,6 +536,8 @@ Partial Public Class ClsPrtput : Inherits ClsComFunc
                         WS += ",J101909 =  " & OdrV("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    WS = WS.Substring(0, nullPos) & (WS.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The update is keyed on the values read from this same row, so it touches
                     ' only the JISYFINP1 row that produced it. TCD and HCD are appended unquoted
                     ' and must be numeric.

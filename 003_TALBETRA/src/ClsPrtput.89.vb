@@ -238,6 +238,7 @@ Partial Public Class ClsPrtput
                         setsql += ",J201009 =  " & "'" + reader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
+                    Dim nullPos As Integer = setsql.Length
                     ' From here on, values are appended without quotes, so the database reads them
                     ' as numbers. Only J0010 is written as a quoted text literal, with its single
                     ' quotes doubled.
@@ -493,6 +494,8 @@ Partial Public Class ClsPrtput
                         setsql &= ",J201909 =  " + reader("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    setsql = setsql.Substring(0, nullPos) & (setsql.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The WHERE clause reuses the key of the joined tb1 row, so each update lands
                     ' on the same JISYFINP2 row the figures were matched to. TCD and HCD are
                     ' appended without quotes, as numbers.

@@ -249,6 +249,7 @@ Partial Public Class ClsPrtput
                     If Row("tb2_DIV") = 36 Then
                         sUpdSql += ",J401009 =  " & ("'" + Row("tb2_J0010").ToString.Replace("'", "''") + "'")
                     End If
+                    Dim nullPos As Integer = sUpdSql.Length
                     ' Same DIV-to-suffix mapping as the J0010 group, now copying tb2_J0011 into
                     ' the J4011xx columns. These values are added without surrounding quotes,
                     ' while the J0010 group wraps its values in quotes.
@@ -477,6 +478,8 @@ Partial Public Class ClsPrtput
                     If Row("tb2_DIV") = 36 Then
                         sUpdSql += ",J401909 =  " & Row("tb2_J0019").ToString
                     End If
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    sUpdSql = sUpdSql.Substring(0, nullPos) & (sUpdSql.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The WHERE clause uses the key values from the same joined row, so the update
                     ' lands on the tb1 row that was read. NENDO is quoted, and TCD and HCD are
                     ' written as bare numbers, matching how the select filters them.

@@ -236,6 +236,7 @@ Partial Public Class ClsPrtput
                         sSql = sSql & ",J301009 =  " & "'" + QuoteText(myReader("tb2_J0010")) + "'"
                     End If
 
+                    Dim nullPos As Integer = sSql.Length
                     ' Same DIV-to-suffix mapping as the group above. From here on the values are
                     ' inserted unquoted.
                     If myReader("tb2_DIV") = 19 Then
@@ -462,6 +463,8 @@ Partial Public Class ClsPrtput
                         sSql = sSql & ",J301909 =  " & myReader("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    sSql = sSql.Substring(0, nullPos) & (sSql.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The target row is keyed by the tb1 values of the joined row, so each UPDATE
                     ' touches exactly the summary row that matched. NENDO is quoted as text, while
                     ' TCD and HCD are written bare as numbers.
