@@ -194,6 +194,7 @@ Partial Public Class ClsPrtput
                     If odbcDR("tb2_DIV") = 7 Then update += ",J101007 =  " & "'" + odbcDR("tb2_J0010").ToString.Replace("'", "''") + "'"
                     If odbcDR("tb2_DIV") = 8 Then update += ",J101008 =  " & "'" + odbcDR("tb2_J0010").ToString.Replace("'", "''") + "'"
                     If odbcDR("tb2_DIV") = 9 Then update += ",J101009 =  " & "'" + odbcDR("tb2_J0010").ToString.Replace("'", "''") + "'"
+                    Dim nullPos As Integer = update.Length
                     '比利in
                     If odbcDR("tb2_DIV") = 1 Then update += ",J101101 =  " + odbcDR("tb2_J0011").ToString
                     If odbcDR("tb2_DIV") = 2 Then update += ",J101102 =  " + odbcDR("tb2_J0011").ToString
@@ -285,6 +286,8 @@ Partial Public Class ClsPrtput
                     If odbcDR("tb2_DIV") = 8 Then update += ",J101908 =  " + odbcDR("tb2_J0019").ToString
                     If odbcDR("tb2_DIV") = 9 Then update += ",J101909 =  " + odbcDR("tb2_J0019").ToString
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    update = update.Substring(0, nullPos) & (update.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     update += " where NENDO = " & "'" & odbcDR("tb1_NENDO") & "'" & " and TCD = " & odbcDR("tb1_TCD") & " and HCD = " & odbcDR("tb1_HCD") & ";"
 
                     'Update実行

@@ -244,6 +244,7 @@ Partial Public Class ClsPrtput
                         strSqlu += ",J201009 =  " & "'" & Replace(OdbcDR("tb2_J0010").ToString, "'", "''") & "'"
                     End If
 
+                    Dim nullPos As Integer = strSqlu.Length
                     ' From this group on, source values go into the statement unquoted, so J0011
                     ' to J0019 must read back as numeric literals. Only J0010, above, is wrapped
                     ' in quotes with its apostrophes doubled.
@@ -500,6 +501,8 @@ Partial Public Class ClsPrtput
                         strSqlu += ",J201909 =  " & OdbcDR("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    strSqlu = strSqlu.Substring(0, nullPos) & (strSqlu.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The key comes from the source row: the same NENDO, TCD and HCD the join
                     ' matched on. TCD and HCD are concatenated unquoted, so they must render as
                     ' numbers.

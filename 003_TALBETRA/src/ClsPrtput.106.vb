@@ -235,6 +235,7 @@ Partial Public Class ClsPrtput
                         sql_update += ",J301009 =  " & "'" & Replace(tbl("tb2_J0010").ToString, "'", "''") & "'"
                     End If
 
+                    Dim nullPos As Integer = sql_update.Length
                     ' J0011 to J0019 are appended unquoted, so each value's ToString must form a
                     ' literal the database accepts for its target column.
                     If tbl("tb2_DIV") = 19 Then
@@ -461,6 +462,8 @@ Partial Public Class ClsPrtput
                         sql_update += ",J301909 =  " & tbl("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    sql_update = sql_update.Substring(0, nullPos) & (sql_update.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The key comes from the tb1 side of the joined row, so each UPDATE touches
                     ' only the JISYFINP3 row it was read with. NENDO is quoted with single quotes
                     ' doubled, while TCD and HCD go in unquoted as in the select.

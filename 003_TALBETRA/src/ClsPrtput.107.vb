@@ -206,6 +206,7 @@ Partial Public Class ClsPrtput
                     End If
 
 
+                    Dim nullPos As Integer = Sql_Updata.Length
                     If dr("tb2_DIV") = 28 Then
                         Sql_Updata += ",J401101 =  " & dr("tb2_J0011").ToString
                     End If
@@ -429,6 +430,8 @@ Partial Public Class ClsPrtput
                     End If
 
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    Sql_Updata = Sql_Updata.Substring(0, nullPos) & (Sql_Updata.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     Sql_Updata += " where NENDO = " & "'" & dr("tb1_NENDO") & "'" _
                         & " and TCD = " & dr("tb1_TCD") _
                         & " and HCD = " & dr("tb1_HCD") _
