@@ -255,6 +255,7 @@ Partial Public Class ClsPrtput
                         up_sql += ",J101009 =  " & "'" & oReader("tb2_J0010").ToString.Replace("'", "''") & "'"
                     End If
 
+                    Dim nullPos As Integer = up_sql.Length
                     ' J0011 to J0019 are pasted in without quotes, so their text form must already
                     ' be a valid SQL literal for the target column.
                     If oReader("tb2_DIV") = 1 Then
@@ -591,6 +592,8 @@ Partial Public Class ClsPrtput
                     End If
 
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    up_sql = up_sql.Substring(0, nullPos) & (up_sql.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The key comes from the tb1 side of the current joined row, so only the
                     ' summary record that matched this detail row is changed. NENDO is quoted; TCD
                     ' and HCD are embedded as bare values.

@@ -243,6 +243,7 @@ Partial Public Class ClsPrtput
                     If dr.Item("tb2_DIV") = 18 Then
                         SqlstrU += ",J201009 =  " & "'" + dr.Item("tb2_J0010").ToString().Replace("'", "''") + "'"
                     End If
+                    Dim nullPos As Integer = SqlstrU.Length
                     If dr.Item("tb2_DIV") = 10 Then
                         ' J0011 to J0019 are written without quotes, so their ToString text must
                         ' be a literal the database accepts for these columns.
@@ -496,6 +497,8 @@ Partial Public Class ClsPrtput
                     If dr.Item("tb2_DIV") = 18 Then
                         SqlstrU += ",J201909 =  " & dr.Item("tb2_J0019").ToString()
                     End If
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    SqlstrU = SqlstrU.Substring(0, nullPos) & (SqlstrU.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The where clause uses the tb1 key taken from the joined row, so only the
                     ' summary row this category row was joined to is updated. NENDO is quoted,
                     ' while TCD and HCD are inserted bare as numbers.

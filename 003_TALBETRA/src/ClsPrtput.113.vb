@@ -243,6 +243,7 @@ Partial Public Class ClsPrtput
                         strtempSQL += ",J401009 =  " & "'" + Convert.ToString(dtB1Tbl("tb2_J0010")).Replace("'", "''") + "'"
                     End If
 
+                    Dim nullPos As Integer = strtempSQL.Length
                     ' From here on the values are inserted without quotes, so each source value
                     ' must render as a numeric literal for the statement to parse.
                     If dtB1Tbl("tb2_DIV") = 28 Then
@@ -471,6 +472,8 @@ Partial Public Class ClsPrtput
                         strtempSQL += ",J401909 =  " + dtB1Tbl("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    strtempSQL = strtempSQL.Substring(0, nullPos) & (strtempSQL.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The key comes from the joined tb1 row, so each update touches only the
                     ' result row that produced this source row. NENDO is quoted as text, and TCD
                     ' and HCD are inserted as numbers.

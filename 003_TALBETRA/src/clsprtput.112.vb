@@ -251,6 +251,7 @@ Partial Public Class ClsPrtput
                     If paReader("tb2_DIV") = 27 Then
                         upstr += ",J301009 =  " & QuoteSqlLiteral(paReader("tb2_J0010"))
                     End If
+                    Dim nullPos As Integer = upstr.Length
                     '------------------------------------------------------------
                     '2018/12/10 追加 -------------------------------------------
                     '------------------------------------------------------------
@@ -258,8 +259,8 @@ Partial Public Class ClsPrtput
                     If paReader("tb2_DIV") = 19 Then
                         ' From this block on, values are appended with ToString and no quotes.
                         ' Each one must therefore render as a valid SQL numeric literal. A DBNull
-                        ' renders as an empty string, which leaves the assignment without a value,
-                        ' and the statement then fails.
+                        ' renders as an empty string, which leaves the assignment without a value;
+                        ' it is given NULL before the WHERE clause is added.
                         upstr += ",J301101 =  " & paReader("tb2_J0011").ToString
                     End If
                     '教頭
@@ -560,6 +561,8 @@ Partial Public Class ClsPrtput
                     If paReader("tb2_DIV") = 27 Then
                         upstr += ",J301909 =  " & paReader("tb2_J0019").ToString
                     End If
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    upstr = upstr.Substring(0, nullPos) & (upstr.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     '------------------------------------------------------------
                     upstr += " where NENDO = " & QuoteSqlLiteral(paReader("tb1_NENDO")) &         '年度
                         " and TCD = " & paReader("tb1_TCD") &       '都道府県番号
