@@ -245,9 +245,10 @@ Partial Public Class ClsPrtput
                         usql += ",J101009 =  " & QuoteSqlText(objDr("tb2_J0010"))
                     End If
 
+                    Dim nullPos As Integer = usql.Length
                     ' J0011 to J0019 are put into the statement unquoted, so each must render as a
-                    ' numeric literal. A null renders as an empty string, which leaves the
-                    ' statement malformed, and the database error comes back through the Catch.
+                    ' numeric literal. A null renders as an empty string, and that assignment is
+                    ' given NULL before the WHERE clause is added.
                     If objDr("tb2_DIV") = 1 Then
                         usql += ",J101101 =  " & objDr("tb2_J0011").ToString
                     End If
@@ -500,6 +501,8 @@ Partial Public Class ClsPrtput
                         usql += ",J101909 =  " & objDr("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    usql = usql.Substring(0, nullPos) & (usql.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' TCD and HCD come from the reader unquoted, so they have to render as numeric
                     ' literals. NENDO is quoted the same way as in the SELECT, so both statements
                     ' compare it as text.

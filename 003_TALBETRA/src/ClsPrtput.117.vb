@@ -219,6 +219,7 @@ Partial Public Class ClsPrtput
                     If RS("tb2_DIV") = 18 Then
                         sqlsetupdateSQL = sqlsetupdateSQL & ",J201009 =  " & "'" + RS("tb2_J0010").ToString().Replace("'", "''") + "'"
                     End If
+                    Dim nullPos As Integer = sqlsetupdateSQL.Length
                     If RS("tb2_DIV") = 10 Then
                         sqlsetupdateSQL = sqlsetupdateSQL & ",J201101 =  " & RS("tb2_J0011").ToString
                     End If
@@ -462,6 +463,8 @@ Partial Public Class ClsPrtput
                     If RS("tb2_DIV") = 18 Then
                         sqlsetupdateSQL = sqlsetupdateSQL & ",J201909 =  " & RS("tb2_J0019").ToString
                     End If
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    sqlsetupdateSQL = sqlsetupdateSQL.Substring(0, nullPos) & (sqlsetupdateSQL.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     sqlsetupdateSQL = sqlsetupdateSQL & " where NENDO = " & "'" & RS("tb1_NENDO").ToString().Replace("'", "''") & "'"
                     sqlsetupdateSQL = sqlsetupdateSQL & " and TCD = " & RS("tb1_TCD")
                     sqlsetupdateSQL = sqlsetupdateSQL & " and HCD = " & RS("tb1_HCD") & ";"

@@ -233,9 +233,10 @@ Partial Public Class ClsPrtput
                         sqlupstr += ",J301009 =  " & ("'" + Replace(ODBCDR("tb2_J0010").ToString, "'", "''") + "'")
                     End If
 
+                    Dim nullPos As Integer = sqlupstr.Length
                     ' J0011 to J0019 go in unquoted, so their text must be a valid numeric
                     ' literal. A null reads as an empty string here and leaves the assignment with
-                    ' nothing after the equals sign.
+                    ' nothing after the equals sign; it is given NULL before the WHERE clause is added.
                     If ODBCDR("tb2_DIV") = 19 Then
                         sqlupstr += ",J301101 =  " & ODBCDR("tb2_J0011").ToString
                     End If
@@ -463,6 +464,8 @@ Partial Public Class ClsPrtput
                         sqlupstr += ",J301909 =  " & ODBCDR("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    sqlupstr = sqlupstr.Substring(0, nullPos) & (sqlupstr.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The key values come from the tb1 columns, so the UPDATE targets the row the
                     ' join matched. NENDO is quoted with apostrophes doubled; TCD and HCD are
                     ' written unquoted.

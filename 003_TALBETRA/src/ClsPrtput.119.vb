@@ -223,6 +223,7 @@ Partial Public Class ClsPrtput
                     If dr("tb2_DIV") = 36 Then
                         wSQL += ",J401009 =  " & QuoteText2(dr("tb2_J0010"))
                     End If
+                    Dim nullPos As Integer = wSQL.Length
                     ' J0011 to J0015 and J0017 to J0019 are written unquoted through ToString, so
                     ' the target columns take them as numeric literals. Each group maps DIV to its
                     ' slot the same way as the label group above. For example, DIV 29 goes to
@@ -459,6 +460,8 @@ Partial Public Class ClsPrtput
                         wSQL += ",J401909 =  " & dr("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    wSQL = wSQL.Substring(0, nullPos) & (wSQL.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The update is keyed on the tb1 values read from this reader row, not on the
                     ' globals. That limits it to the single row the join produced. TCD and HCD go
                     ' in unquoted.
