@@ -255,9 +255,10 @@ Partial Public Class ClsPrtput
                     If Dr("tb2_DIV") = 9 Then
                         w += ",J101009 =  " & "'" + Replace(Dr("tb2_J0010").ToString, "'", "''") + "'"
                     End If
+                    Dim nullPos As Integer = w.Length
                     ' J0011 to J0019 go in unquoted, so each must render as a SQL numeric literal.
                     ' A DBNull renders as an empty string, which leaves "J1011dd =" with no value;
-                    ' the statement then fails and the error surfaces through the Catch.
+                    ' that assignment is given NULL before the WHERE clause is added.
                     If Dr("tb2_DIV") = 1 Then
                         w += ",J101101 =  " & Dr("tb2_J0011").ToString
                     End If
@@ -510,6 +511,8 @@ Partial Public Class ClsPrtput
                     If Dr("tb2_DIV") = 9 Then
                         w += ",J101909 =  " & Dr("tb2_J0019").ToString
                     End If
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    w = w.Substring(0, nullPos) & (w.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The record is located by its full key (NENDO, TCD, HCD) taken from the row
                     ' just read, so each statement touches only the record that row came from. As
                     ' in the select, TCD and HCD are placed unquoted, and NENDO is quoted with

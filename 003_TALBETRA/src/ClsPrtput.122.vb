@@ -227,6 +227,7 @@ Partial Public Class ClsPrtput
                     If r1("tb2_DIV") = 17 Then sqlUP += ",J201008 =  " & "'" + r1("tb2_J0010").ToString.Replace("'", "''") + "'"
                     If r1("tb2_DIV") = 18 Then sqlUP += ",J201009 =  " & "'" + r1("tb2_J0010").ToString.Replace("'", "''") + "'"
 
+                    Dim nullPos As Integer = sqlUP.Length
                     If r1("tb2_DIV") = 10 Then sqlUP += ",J201101 =  " + r1("tb2_J0011").ToString
                     If r1("tb2_DIV") = 11 Then sqlUP += ",J201102 =  " + r1("tb2_J0011").ToString
                     If r1("tb2_DIV") = 12 Then sqlUP += ",J201103 =  " + r1("tb2_J0011").ToString
@@ -318,6 +319,8 @@ Partial Public Class ClsPrtput
                     If r1("tb2_DIV") = 18 Then sqlUP += ",J201909 =  " + r1("tb2_J0019").ToString
 
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    sqlUP = sqlUP.Substring(0, nullPos) & (sqlUP.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     sqlUP += " where NENDO = '" & r1("tb1_NENDO") & "' and TCD = " & r1("tb1_TCD") & " and HCD = " & r1("tb1_HCD") & ";"
 
                     db.ExecuteSql(sqlUP, -1)

@@ -218,9 +218,10 @@ Partial Public Class ClsPrtput
                     If reader("tb2_DIV") = 27 Then sSQL += ",J301009 =  " & "'" + Replace(CStr(reader("tb2_J0010")), "'", "''") + "'"
 
 
-                    ' J0011 to J0019 are inserted without quotes, so each must hold a non-null
+                    Dim nullPos As Integer = sSQL.Length
+                    ' J0011 to J0019 are inserted without quotes, so each must hold a
                     ' numeric value. DBNull.ToString() gives an empty string, which leaves
-                    ' "J3011nn =" with no value and makes the UPDATE invalid SQL.
+                    ' "J3011nn =" with no value; that assignment is given NULL before the WHERE.
                     If reader("tb2_DIV") = 19 Then sSQL += ",J301101 =  " & reader("tb2_J0011").ToString
                     If reader("tb2_DIV") = 20 Then sSQL += ",J301102 =  " & reader("tb2_J0011").ToString
                     If reader("tb2_DIV") = 21 Then sSQL += ",J301103 =  " & reader("tb2_J0011").ToString
@@ -301,6 +302,8 @@ Partial Public Class ClsPrtput
                     If reader("tb2_DIV") = 26 Then sSQL += ",J301908 =  " & reader("tb2_J0019").ToString
                     If reader("tb2_DIV") = 27 Then sSQL += ",J301909 =  " & reader("tb2_J0019").ToString
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    sSQL = sSQL.Substring(0, nullPos) & (sSQL.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The WHERE clause uses the key of the joined JISYFINP3 row, so each UPDATE
                     ' reaches only the rows sharing that NENDO, TCD and HCD. TCD and HCD are
                     ' inserted unquoted, as numbers.

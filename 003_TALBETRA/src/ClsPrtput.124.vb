@@ -257,6 +257,7 @@ Partial Public Class ClsPrtput
                         UPDATE_SQL += ",J401009 =  " & "'" + reader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
+                    Dim nullPos As Integer = UPDATE_SQL.Length
                     '月別
                     If reader("tb2_DIV") = 28 Then     '予算前々年度　
                         UPDATE_SQL += ",J401101 =  " + reader("tb2_J0011").ToString()
@@ -491,6 +492,8 @@ Partial Public Class ClsPrtput
                         UPDATE_SQL += ",J401909 =  " + reader("tb2_J0019").ToString()
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    UPDATE_SQL = UPDATE_SQL.Substring(0, nullPos) & (UPDATE_SQL.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     '更新対象
                     UPDATE_SQL += " where NENDO = '" & reader("tb1_NENDO") & "'" & " and TCD = " & reader("tb1_TCD") & " and HCD = " & reader("tb1_HCD") & ";"
 
