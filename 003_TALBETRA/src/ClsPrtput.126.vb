@@ -248,6 +248,7 @@ Partial Public Class ClsPrtput
                         strsql += ",J101009 =  " & "'" + Replace(sqlReader("tb2_J0010").ToString, "'", "''") + "'"
                     End If
 
+                    Dim nullPos As Integer = strsql.Length
                     ' The target column is J10, then the last digit of the source column as the
                     ' group digit, then DIV as two digits. For DIV 3, J0013 goes to J101303 and
                     ' J0010 goes to J101003. Only positions 01 to 09 of each group are ever
@@ -255,8 +256,8 @@ Partial Public Class ClsPrtput
                     If sqlReader("tb2_DIV") = 1 Then
                         ' J0011 to J0019 are spliced in without quotes, so they must already read
                         ' as SQL literals. A null value turns into an empty string here, leaving
-                        ' nothing after the equals sign, and the database then rejects the
-                        ' statement.
+                        ' nothing after the equals sign; that assignment is given NULL before
+                        ' the WHERE clause is added.
                         strsql += ",J101101 =  " & sqlReader("tb2_J0011").ToString
                     End If
                     If sqlReader("tb2_DIV") = 2 Then
@@ -508,6 +509,8 @@ Partial Public Class ClsPrtput
                         strsql += ",J101909 =  " & sqlReader("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    strsql = strsql.Substring(0, nullPos) & (strsql.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The UPDATE matches on the joined row's own three keys, so it reaches that
                     ' row and any other row sharing those keys. NENDO is quoted with quotes
                     ' doubled, while TCD and HCD go in bare, the same way the select treats them.

@@ -256,10 +256,11 @@ Partial Public Class ClsPrtput
                         lblSql += ",J201009 =  " & "'" + myReader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
+                    Dim nullPos As Integer = lblSql.Length
                     ' From here on, the values from J0011 to J0019 are written without quotes, so
                     ' they must render as SQL numbers. A null renders as an empty string, which
-                    ' leaves "J201101 =  ," in the statement; the database rejects that, and the
-                    ' error is rethrown by the catch below.
+                    ' leaves "J201101 =  ," in the statement; that assignment is given NULL before
+                    ' the WHERE clause is added.
                     If myReader("tb2_DIV") = 16 Then
                         lblSql &= ",J201101 =  " & myReader("tb2_J0011").ToString
                     End If
@@ -512,6 +513,8 @@ Partial Public Class ClsPrtput
                         lblSql &= ",J201909 =  " & myReader("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    lblSql = lblSql.Substring(0, nullPos) & (lblSql.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' TCD and HCD are appended without quotes, so they must render as numbers; the
                     ' year is quoted and its quotes doubled, as it is in the SET clause.
                     lblSql += " where NENDO = " & "'" & myReader("tb1_NENDO").ToString.Replace("'", "''") & "'" & " and TCD = " & myReader("tb1_TCD") & " and HCD = " & myReader("tb1_HCD") & ";"

@@ -284,6 +284,7 @@ Partial Public Class ClsPrtput
                         strSQL2 = strSQL2 + (",J401009 =  " & QuoteSqlText(oReader("tb2_J0010")))
                     End If
 
+                    Dim nullPos As Integer = strSQL2.Length
                     ' Amounts are added as unquoted literals using ToString. The value read must
                     ' therefore come out as a valid SQL number.
                     If oReader("tb2_DIV") = 46 Then
@@ -511,6 +512,8 @@ Partial Public Class ClsPrtput
                         strSQL2 = strSQL2 + ",J401909 =  " & oReader("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    strSQL2 = strSQL2.Substring(0, nullPos) & (strSQL2.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The key is taken from this joined row's tb1 columns, so the UPDATE targets
                     ' the same period-plan row that the join matched. NENDO is quoted, while TCD
                     ' and HCD are added as bare values.
