@@ -231,6 +231,7 @@ Partial Public Class ClsPrtput
                     End If
 
 
+                    Dim nullPos As Integer = strSql.Length
                     If odr("tb2_DIV") = 1 Then
                         strSql += ",J101101 =  " & odr("tb2_J0011").ToString
                     End If
@@ -562,6 +563,8 @@ Partial Public Class ClsPrtput
                         strSql += ",J101909 =  " & odr("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    strSql = strSql.Substring(0, nullPos) & (strSql.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     strSql += " where NENDO = " & "'" & odr("tb1_NENDO") & "'" & " and TCD = " & odr("tb1_TCD") & " and HCD = " & odr("tb1_HCD") & ";"
 
                     db.ExecuteSql(strSql, -1)

@@ -268,6 +268,7 @@ Partial Public Class ClsPrtput
                         sqlUpdate += ",J201009 =  " & SqlText2(dr("tb2_J0010"))
                     End If
 
+                    Dim nullPos As Integer = sqlUpdate.Length
                     ' J0011 feeds group J2011, J0012 feeds J2012, and so on up to J0019 and J2019.
                     ' The same suffix rule applies in each group. Example: a DIV 19 row with J0013
                     ' = 5 sets J201304 = 5.
@@ -525,6 +526,8 @@ Partial Public Class ClsPrtput
                         sqlUpdate += ",J201909 =  " & dr("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    sqlUpdate = sqlUpdate.Substring(0, nullPos) & (sqlUpdate.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The key comes from tb1, which the join made equal to the tb2 key. NENDO is
                     ' quoted, while TCD and HCD are inserted as bare text. If two tb2 rows share a
                     ' DIV for the same institution, the later one overwrites the same columns.

@@ -204,7 +204,7 @@ Partial Public Class ClsPrtput
                     If rs("tb2_DIV") = 46 Then '科目=46
                         ' J0010 is the only text value. It is quoted, and embedded single quotes
                         ' are doubled. The other fields go in unquoted, so each one must hold a
-                        ' non-null number for the statement to parse.
+                        ' number; a null one is given NULL before the WHERE clause is added.
                         wrk += ",J401001 =  " & "'" & rs("tb2_J0010").ToString().Replace("'", "''") & "'"
                         '（１）人件費の状況 J401101=職員数
                         wrk += ",J401101 =  " & rs("tb2_J0011").ToString()
@@ -387,6 +387,10 @@ Partial Public Class ClsPrtput
                         wrk += ",J401909 =  " & rs("tb2_J0019").ToString()
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    ' The figures follow the quoted J0010 text of the branch, so they start after its closing quote.
+                    Dim nullPos As Integer = wrk.LastIndexOf("'") + 1
+                    wrk = wrk.Substring(0, nullPos) & (wrk.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The WHERE clause uses the keys of the statement row the reader is on, so
                     ' each UPDATE touches only that row's category columns. TCD and HCD go in
                     ' unquoted, so they must be numeric.

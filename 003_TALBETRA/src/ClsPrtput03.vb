@@ -216,9 +216,10 @@ Partial Public Class ClsPrtput
                     If tb("tb2_DIV") = 37 Then sql += ",J301007 =  " & "'" & Replace(tb("tb2_J0010").ToString, "'", "''") & "'"
                     If tb("tb2_DIV") = 38 Then sql += ",J301008 =  " & "'" & Replace(tb("tb2_J0010").ToString, "'", "''") & "'"
                     If tb("tb2_DIV") = 39 Then sql += ",J301009 =  " & "'" & Replace(tb("tb2_J0010").ToString, "'", "''") & "'"
-                    ' The J0011 to J0019 values go in unquoted, so they must be non-null numbers.
-                    ' A DBNull gives an empty string and leaves nothing after the equals sign,
-                    ' which makes the UPDATE fail and surfaces through the Catch below.
+                    Dim nullPos As Integer = sql.Length
+                    ' The J0011 to J0019 values go in unquoted, so they must be numbers.
+                    ' A DBNull gives an empty string and leaves nothing after the equals sign;
+                    ' that assignment is given NULL before the WHERE clause is added.
                     If tb("tb2_DIV") = 31 Then sql += ",J301101 =  " & tb("tb2_J0011").ToString
                     If tb("tb2_DIV") = 32 Then sql += ",J301102 =  " & tb("tb2_J0011").ToString
                     If tb("tb2_DIV") = 33 Then sql += ",J301103 =  " & tb("tb2_J0011").ToString
@@ -291,6 +292,8 @@ Partial Public Class ClsPrtput
                     If tb("tb2_DIV") = 37 Then sql += ",J301907 =  " & tb("tb2_J0019").ToString
                     If tb("tb2_DIV") = 38 Then sql += ",J301908 =  " & tb("tb2_J0019").ToString
                     If tb("tb2_DIV") = 39 Then sql += ",J301909 =  " & tb("tb2_J0019").ToString
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    sql = sql.Substring(0, nullPos) & (sql.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' Every JISYFINP3 row with this NENDO, TCD and HCD is updated. Rows for
                     ' different DIV values write disjoint columns, so all nine land in the same
                     ' target row without overwriting each other.
