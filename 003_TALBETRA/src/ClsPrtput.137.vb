@@ -220,6 +220,7 @@ Partial Public Class ClsPrtput
                     If dr("tb2_DIV") = 9 Then
                         strSql2 += ",J101009 =  " & "'" + Replace(dr("tb2_J0010").ToString, "'", "''") + "'"
                     End If
+                    Dim nullPos As Integer = strSql2.Length
                     If dr("tb2_DIV") = 1 Then
                         strSql2 += ",J101101 =  " & dr("tb2_J0011").ToString()
                     End If
@@ -464,6 +465,8 @@ Partial Public Class ClsPrtput
                         strSql2 += ",J101909 =  " & dr("tb2_J0019").ToString()
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    strSql2 = strSql2.Substring(0, nullPos) & (strSql2.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     strSql2 += " where NENDO = " & "'" & dr("tb1_NENDO") & "'" & " and TCD = " & dr("tb1_TCD") & " and HCD = " & dr("tb1_HCD") & ";"
                     db.ExecuteSql(strSql2, -1)
                 End While

@@ -229,10 +229,11 @@ Partial Public Class ClsPrtput
                     If dr.Item("tb2_DIV") = 23 Then strSQLu += ",J201008 =  " & "'" + strJ0010 + "'"
                     If dr.Item("tb2_DIV") = 24 Then strSQLu += ",J201009 =  " & "'" + strJ0010 + "'"
 
+                    Dim nullPos As Integer = strSQLu.Length
                     ' The nine figure blocks follow the same rule: tb2 column J001n goes to J201n
                     ' plus the slot. For DIV 20, the value of J0013 goes to J201305. These values
-                    ' are appended without quotes or escaping, so each must be non-null and must
-                    ' render as a SQL number literal.
+                    ' are appended without quotes or escaping, so each must render as a SQL
+                    ' number literal; a null one is given NULL before the WHERE clause is added.
                     If dr.Item("tb2_DIV") = 16 Then strSQLu += ",J201101 =  " + dr.Item("tb2_J0011").ToString
                     If dr.Item("tb2_DIV") = 17 Then strSQLu += ",J201102 =  " + dr.Item("tb2_J0011").ToString
                     If dr.Item("tb2_DIV") = 18 Then strSQLu += ",J201103 =  " + dr.Item("tb2_J0011").ToString
@@ -323,6 +324,8 @@ Partial Public Class ClsPrtput
                     If dr.Item("tb2_DIV") = 23 Then strSQLu += ",J201908 =  " + dr.Item("tb2_J0019").ToString
                     If dr.Item("tb2_DIV") = 24 Then strSQLu += ",J201909 =  " + dr.Item("tb2_J0019").ToString
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    strSQLu = strSQLu.Substring(0, nullPos) & (strSQLu.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The update targets the same NENDO, TCD and HCD as the joined row, so each
                     ' source row writes only into its own summary record. Rows with different DIV
                     ' write disjoint columns and cannot overwrite each other. Two source rows with
