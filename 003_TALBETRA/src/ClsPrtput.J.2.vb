@@ -247,10 +247,11 @@ Partial Public Class ClsPrtput
                         strSQL += ",J301015 =  " & "'" + Replace(dr("tb2_J0010").ToString, "'", "''") + "'"
                     End If
 
+                    Dim nullPos As Integer = strSQL.Length
                     ' From this group on, values are spliced in without quotes, unlike J0010
-                    ' above. J0011 to J0019 therefore have to be numeric and non-null. An empty
-                    ' value would leave an assignment with nothing after the equals sign, the
-                    ' statement would fail, and the whole copy would end in the exception below.
+                    ' above. J0011 to J0019 therefore have to be numeric. A null value leaves an
+                    ' assignment with nothing after the equals sign, which is given NULL before
+                    ' the WHERE clause is added.
                     If dr("tb2_DIV") = 31 Then
                         strSQL += ",J301101 =  " + dr("tb2_J0011").ToString
                     End If
@@ -619,6 +620,8 @@ Partial Public Class ClsPrtput
                         strSQL += ",J301915 =  " + dr("tb2_J0019").ToString
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    strSQL = strSQL.Substring(0, nullPos) & (strSQL.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The target row is found by the same NENDO, TCD and HCD key the join used.
                     ' All category rows for one key land in one report row, each in its own slot.
                     ' Slots with no detail row for this classification keep whatever they held

@@ -301,12 +301,13 @@ Partial Public Class ClsPrtput
                         sSql2 += ",J201015 =  " & "'" + sJ0010 + "'"
                     End If
 
+                    Dim nullPos As Integer = sSql2.Length
                     '列が16の場合
                     If rs.Item("tb2_DIV") = 16 Then
                         ' From J0011 onward the value is written without quotes, unlike J0010
                         ' above, so it goes in as the plain text of the read value. A null field
-                        ' gives an empty string here, which leaves "J2011xx =" with no value. The
-                        ' statement then fails and the error comes out through the Catch below.
+                        ' gives an empty string here, which leaves "J2011xx =" with no value; that
+                        ' assignment is given NULL before the WHERE clause is added.
                         sSql2 += ",J201101 =  " & rs.Item("tb2_J0011").ToString()
                     End If
                     '列が17の場合
@@ -857,6 +858,8 @@ Partial Public Class ClsPrtput
                         sSql2 += ",J201915 =  " & rs.Item("tb2_J0019").ToString()
                     End If
 
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    sSql2 = sSql2.Substring(0, nullPos) & (sSql2.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     ' The WHERE uses the key read from this same row, so each statement touches
                     ' only the JISYFINP2 row its values were joined from. TCD and HCD are placed
                     ' without quotes.
