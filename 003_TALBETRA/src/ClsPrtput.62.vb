@@ -244,9 +244,9 @@ Partial Public Class ClsPrtput
                         SQL += ",J401009 =  " & "'" + BCdr("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
+                    Dim nullPos As Integer = SQL.Length
                     ' Amounts are inserted without quotes. A NULL amount renders as empty text,
-                    ' which leaves nothing after "=", so the database rejects the statement and
-                    ' the error reaches the Catch below.
+                    ' and that assignment is given NULL before the WHERE clause is added.
                     If BCdr("tb2_DIV") = 28 Then
                         SQL += ",J401101 = " + " " + BCdr("tb2_J0011").ToString
                     End If
@@ -554,6 +554,8 @@ Partial Public Class ClsPrtput
                     ' TCD and HCD are inlined unquoted, exactly as read. They are the key the join
                     ' matched on, so each UPDATE reaches only the yearly record that owns this
                     ' category row.
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    SQL = SQL.Substring(0, nullPos) & (SQL.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     SQL += " where NENDO = " & "'" & BCdr("tb1_NENDO").ToString.Replace("'", "''") & "'" & " and TCD = " & BCdr("tb1_TCD") & " and HCD = " & BCdr("tb1_HCD") & ";"
 
                     ' Each category row gets its own UPDATE against the same yearly record.

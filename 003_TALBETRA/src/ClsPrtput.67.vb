@@ -222,10 +222,10 @@ Partial Public Class ClsPrtput
                         s += ",J301009 =  " & ToSqlLiteralJ07026FS7(dt("tb2_J0010"))
                     End If
 
+                    Dim nullPos As Integer = s.Length
                     ' J0011 through J0019 are appended as bare text with no quoting, so these
                     ' columns receive numeric literals. A DBNull value becomes an empty
-                    ' string, which leaves an assignment with no right-hand side, and that
-                    ' row's UPDATE fails.
+                    ' string, and that assignment is given NULL before the WHERE clause is added.
                     If dt("tb2_DIV") = 19 Then
                         s &= ",J301101 =  " & dt("tb2_J0011").ToString
                     End If
@@ -460,6 +460,8 @@ Partial Public Class ClsPrtput
                     ' the same columns, and the one read later wins. ORDER BY DIV does not fix
                     ' the order between such rows. NENDO is quoted here, while TCD and HCD are
                     ' inserted unquoted.
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    s = s.Substring(0, nullPos) & (s.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     s += " where NENDO = " & ToSqlLiteralJ07026FS7(dt("tb1_NENDO")) & " and TCD = " & dt("tb1_TCD") & " and HCD = " & dt("tb1_HCD") & ";"
 
                     ' Each row is written by its own statement, and this method opens no

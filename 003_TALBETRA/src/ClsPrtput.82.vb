@@ -250,9 +250,10 @@ Partial Public Class ClsPrtput
                         uSQL2 += ",J101009 =  " & "'" + dr_J07033FS5.GetValue(dr_J07033FS5.GetOrdinal("tb2_J0010")).ToString().Replace("'", "''") + "'"
                     End If
 
+                    Dim nullPos As Integer = uSQL2.Length
                     ' From here on, J0011 to J0019 are appended unquoted through ToString, so each
-                    ' must render as a numeric literal. A null value renders as empty text and
-                    ' leaves "=  ," in the statement, which the database rejects.
+                    ' must render as a numeric literal. A null value renders as empty text, and
+                    ' that assignment is given NULL before the WHERE clause is added.
                     If dr_J07033FS5.GetValue(dr_J07033FS5.GetOrdinal("tb2_DIV")) = 1 Then
                         uSQL2 += ",J101101 =  " + dr_J07033FS5.GetValue(dr_J07033FS5.GetOrdinal("tb2_J0011")).ToString
                     End If
@@ -507,6 +508,8 @@ Partial Public Class ClsPrtput
                     ' The where clause uses the same three keys as the join, so it reaches the
                     ' record the row came from. If JISYFINP1 holds several rows with one key, all
                     ' of them are updated. TCD and HCD are appended unquoted, as read.
+                    ' A NULL source value renders as an empty string, so its assignment gets the NULL literal.
+                    uSQL2 = uSQL2.Substring(0, nullPos) & (uSQL2.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,").TrimEnd(","c)
                     uSQL2 += " where NENDO = " & "'" & dr_J07033FS5.GetValue(dr_J07033FS5.GetOrdinal("tb1_NENDO")).ToString().Replace("'", "''") & "'" & " and TCD = " & dr_J07033FS5.GetValue(dr_J07033FS5.GetOrdinal("tb1_TCD")) & " and HCD = " & dr_J07033FS5.GetValue(dr_J07033FS5.GetOrdinal("tb1_HCD")) & ";"
                     ' Each statement is sent as soon as it is built. An error here stops the loop,
                     ' and this method does not undo the statements already sent.
