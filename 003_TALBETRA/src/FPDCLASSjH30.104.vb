@@ -138,6 +138,7 @@ Partial Public Class FPDCLASSjH30
                             If (Val(JISYFDW2(2, i))) >= 300 And (Val(JISYFDW2(2, i))) <= 887 Then
                                 wSQL = wSQL & If(wDIV = 52, Val(JW0014_53(9)), If(wDIV = 53, Val(JW0014_53(10)), If(wDIV = 54, Val(JW0014_53(11)), 0)))
                             End If
+                            If Not ((Val(JISYFDW2(2, i)) >= 1 And Val(JISYFDW2(2, i)) <= 299) Or (Val(JISYFDW2(2, i)) >= 300 And Val(JISYFDW2(2, i)) <= 887)) Then wSQL = wSQL & "0"
                             wSQL = wSQL & ",SEL = 0"
                             wSQL = wSQL & ",CDATE = '" & DateTime.Today & "'"
                             wSQL = wSQL & " WHERE "
@@ -219,6 +220,7 @@ Partial Public Class FPDCLASSjH30
                                 If (Val(JISYFDW2(2, i))) >= 300 And (Val(JISYFDW2(2, i))) <= 887 Then
                                     wSQL = wSQL & If(wDIV = 52, Val(JW0014_53(9)), If(wDIV = 53, Val(JW0014_53(10)), If(wDIV = 54, Val(JW0014_53(11)), 0)))
                                 End If
+                                If Not ((Val(JISYFDW2(2, i)) >= 1 And Val(JISYFDW2(2, i)) <= 299) Or (Val(JISYFDW2(2, i)) >= 300 And Val(JISYFDW2(2, i)) <= 887)) Then wSQL = wSQL & "0"
                                 wSQL = wSQL & "," & "0"
                                 wSQL = wSQL & ", '" & DateTime.Today & "'"
                                 wSQL = wSQL & ")"
