@@ -32,7 +32,10 @@ Partial Public Class FPDCLASSjH30
                 ReDim JISY01W1(200, wTXTRecord.Length - 1)
                 wMax = 0
             Else
-                wMax = JISY01W1.GetLength(1)
+                wMax = 0
+                Do While wMax < JISY01W1.GetLength(1) AndAlso JISY01W1(0, wMax) IsNot Nothing AndAlso JISY01W1(0, wMax) <> ""
+                    wMax += 1
+                Loop
                 ReDim Preserve JISY01W1(200, JISY01W1.GetLength(1) + wTXTRecord.Length - 1)
             End If
 
