@@ -75,11 +75,11 @@ Partial Public Class FPDCLASSjH30
 
                     ﾄﾄﾞｳﾌｹﾝ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     ｼｸﾁｮｳｿﾝ = "00"
-                    ' Key layout is year + "000000" + prefecture + raw HCD + "00". For example,
-                    ' 2018, prefecture "13" and HCD "5" give "201800000013500". The raw HCD text
-                    ' is used here, so "5" and "005" produce different keys even though both store
+                    ' Key layout is year + "000000" + prefecture + three-digit HCD + "00". For
+                    ' example, 2018, prefecture "13" and HCD "5" give "20180000001300500". The HCD
+                    ' is padded here, so "5" and "005" produce the same key, matching the stored
                     ' HCD 005.
-                    key = DateTime.Parse(ﾈﾝﾄﾞ).ToString("yyyy") + "000000" + ﾄﾄﾞｳﾌｹﾝ + JISYFDW2(2, I) + Integer.Parse(ｼｸﾁｮｳｿﾝ).ToString("00")
+                    key = DateTime.Parse(ﾈﾝﾄﾞ).ToString("yyyy") + "000000" + ﾄﾄﾞｳﾌｹﾝ + Val(JISYFDW2(2, I)).ToString("000") + Integer.Parse(ｼｸﾁｮｳｿﾝ).ToString("00")
 
                     If ワーク有(JISYFDW2(2, I), "保険者マスタ", "HCD", "SEL=1") = True Then
 
