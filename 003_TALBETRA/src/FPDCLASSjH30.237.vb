@@ -499,10 +499,10 @@ Partial Public Class FPDCLASSjH30
                             SqlTxt += "," & "0"
                             SqlTxt += ", '" & System.DateTime.Today & "'"
                             SqlTxt += ")"
-                            ' A failed insert is not reported. The loop continues, and the
-                            ' method still returns True.
+                            ' A failed insert ends the run, and the method returns False.
                             If dbj.ExecuteSql5(SqlTxt) <= 0 Then
                                 'エラー
+                                Exit Function
                             End If
                         End If
                     End If
