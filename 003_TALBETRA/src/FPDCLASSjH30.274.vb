@@ -78,7 +78,7 @@ Partial Public Class FPDCLASSjH30
             strSQL += " where " _
             & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " _
             & "  and " _
-            & "  tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString _
+            & "  tb1.TCD=" & Val(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ).ToString _
             & " and " _
             & "  EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD) " _
             & " and " _
@@ -87,9 +87,9 @@ Partial Public Class FPDCLASSjH30
             strSQL += " where " _
             & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " _
             & "  and " _
-            & "  tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString _
+            & "  tb1.TCD=" & Val(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ).ToString _
             & "   and " _
-            & "  tb1.HCD=" & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString _
+            & "  tb1.HCD=" & Val(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ).ToString _
             & " and " _
             & "  EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD) " _
             & " and " _
@@ -101,14 +101,15 @@ Partial Public Class FPDCLASSjH30
 
         ' Errors are rethrown rather than returned, so callers get True or an exception.
         DJOK2000 = False
+        Dim sw As StreamWriter = Nothing
         Try
             ' Code page 932 is used for the output encoding. Every character written is ASCII,
             ' which keeps the file within the 7-bit layout.
             Dim enc As Encoding = Encoding.GetEncoding(932)
-            ' An existing file at gPATH is overwritten, not appended to.
-            Dim sw As StreamWriter = New StreamWriter(gPATH, False, enc)
             ' Holds only the count from this call. The total across calls is kept in JISCNT.
             OUTCNT = 0
+            ' An existing file at gPATH is overwritten, not appended to.
+            sw = New StreamWriter(gPATH, False, enc)
 
             dr = dbj.ExecuteSql2(strSQL)
             ' With no rows nothing is written, and the Finally block removes the empty file.
@@ -205,6 +206,9 @@ Partial Public Class FPDCLASSjH30
             ' Runs on both success and failure. An export with no records is deleted. Otherwise
             ' the records written, even from a run that failed partway, are added to the running
             ' total.
+            If sw IsNot Nothing Then
+                sw.Close()
+            End If
             If OUTCNT = 0 And File.Exists(gPATH) Then
                 File.Delete(gPATH)
             Else
