@@ -16,6 +16,7 @@ Partial Public Class FPDCLASSjH30
                             , ByVal gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ As String _
                             , ByVal gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ As String) As Boolean
         Dim rDataReader As OdbcDataReader = Nothing
+        Dim cSW As StreamWriter = Nothing
         Dim wRecord As String = ""
         ' These arrays are class fields, so they are reset here to drop rows left over from an
         ' earlier call.
@@ -32,7 +33,7 @@ Partial Public Class FPDCLASSjH30
 
             ' Code page 932 is Shift-JIS. The False flag overwrites any existing file.
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
-            Dim cSW As New StreamWriter(gPATH, False, enc)
+            cSW = New StreamWriter(gPATH, False, enc)
 
             ' OUTCNT is the last row index, not a count. At -1 no loop runs and the file is left
             ' empty.
@@ -119,6 +120,9 @@ Partial Public Class FPDCLASSjH30
             ' The method returns True only when no exception escapes.
             Throw New Exception("DJOK2215 " & ex.Message, ex)
         Finally
+            If cSW IsNot Nothing Then
+                cSW.Close()
+            End If
             ' This runs even when an exception is thrown. With no rows the empty file is deleted.
             ' Otherwise JISCNT grows by OUTCNT, which is -1 if the file is already gone.
             If OUTCNT = -1 And File.Exists(gPATH) = True Then
