@@ -270,14 +270,16 @@ Partial Public Class FPDCLASSjH30
                 keys1(xi) = JISYFDW(1, xi)
                 keys2(xi) = JISYFDW(2, xi)
                 keys3(xi) = JISYFDW(3, xi)
+                keys4(xi) = JISYFDW(0, xi)
                 ary(xi) = strSQL
 
             Next
 
             For xi As Integer = 0 To OUTCNT
-                ' New keys0 elements start as Nothing, and keys4 and keys5 are never set, so both
-                ' concatenate as empty. The key is prefecture, insurer and form, e.g. "13" & "101"
-                ' & "02" = "1310102". The fixed widths make the string order match numeric order.
+                ' New keys0 elements start as Nothing, and keys5 is never set, so both
+                ' concatenate as empty. The key is prefecture, insurer, form and year, e.g. "13" &
+                ' "101" & "02" & "21" = "131010221". The fixed widths make the string order match
+                ' numeric order.
                 keys0(xi) = keys0(xi) & keys1(xi)
                 keys0(xi) = keys0(xi) & keys2(xi)
                 keys0(xi) = keys0(xi) & keys3(xi)
