@@ -80,10 +80,11 @@ Partial Public Class FPDCLASSjH30
         End If
         SelK += " ORDER BY TCD ASC , HCD ASC "
         DJON0B00 = False
+        Dim sw As System.IO.StreamWriter = Nothing
         Try
 
             Dim objOJT0 = System.Text.Encoding.GetEncoding(932)
-            Dim sw As New System.IO.StreamWriter(gPATH, False, objOJT0)
+            sw = New System.IO.StreamWriter(gPATH, False, objOJT0)
             OUTCNT = 0
             'SQL実行
             DA = dbj.ExecuteSql2(SelK)
@@ -164,8 +165,12 @@ Partial Public Class FPDCLASSjH30
             End If
             sw.Close()
         Catch ex As Exception
+            OUTCNT = 0
             Throw New Exception("DJON0B00 " + ex.Message, ex)
         Finally
+            If sw IsNot Nothing Then
+                sw.Close()
+            End If
             If OUTCNT = 0 And IO.File.Exists(gPATH) Then
                 IO.File.Delete(gPATH)
             Else
