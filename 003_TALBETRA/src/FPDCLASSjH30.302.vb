@@ -164,11 +164,12 @@ Partial Public Class FPDCLASSjH30
         keys4(0) = ""
         keys5(0) = ""
         ary(0) = ""
+        Dim sw As StreamWriter = Nothing
         DJON0C038 = False
         Try
             ' Code page 932 is Shift-JIS. False overwrites any existing file at gPATH.
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
-            Dim sw As New StreamWriter(gPATH, False, enc)
+            sw = New StreamWriter(gPATH, False, enc)
             For i As Integer = 0 To OUTCNT
                 ' When OLDHCD is present, it replaces HCD in both the output record and the sort
                 ' key. "0" counts as absent, the same as empty.
@@ -273,11 +274,12 @@ Partial Public Class FPDCLASSjH30
         Finally
             ' This also runs on failure. OUTCNT = -1 means no rows were collected, so the file
             ' that the StreamWriter already created or truncated is deleted rather than left
-            ' empty. Otherwise OUTCNT is added to JISCNT, even if writing failed.
+            ' empty. Otherwise the row count, OUTCNT + 1, is added to JISCNT, even if writing failed.
+            If sw IsNot Nothing Then sw.Dispose()
             If OUTCNT = -1 And File.Exists(gPATH) Then
                 File.Delete(gPATH)
             Else
-                JISCNT = JISCNT + OUTCNT
+                JISCNT = JISCNT + OUTCNT + 1
             End If
 
 
