@@ -142,10 +142,12 @@ Partial Public Class FPDCLASSjH30
 
         DJOY0501 = False
 
+        Dim sw As System.IO.StreamWriter = Nothing
+
         Try
             '***** ファイルOPEN (Shift_JIS)
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
-            Dim sw As New System.IO.StreamWriter(gPATH, False, enc)
+            sw = New System.IO.StreamWriter(gPATH, False, enc)
 
             OUTCNT = 0
 
@@ -280,9 +282,14 @@ Partial Public Class FPDCLASSjH30
 
         Catch ex As Exception
 
+            OUTCNT = 0
             Throw New Exception("DJOY0501 " & ex.Message, ex)
 
         Finally
+            If sw IsNot Nothing Then
+                sw.Close()
+            End If
+
             If OUTCNT = 0 And System.IO.File.Exists(gPATH) Then
                 System.IO.File.Delete(gPATH)
             Else
