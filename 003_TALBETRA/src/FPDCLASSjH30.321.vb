@@ -18,7 +18,7 @@ Partial Public Class FPDCLASSjH30   '(20180424)'
 
         Dim READSTR As OdbcDataReader = Nothing
         Dim dummy As String = ""
-        Dim sr As StreamWriter
+        Dim sr As StreamWriter = Nothing
 
         ' Shrinking to one empty element drops the keys and lines of any earlier call, since these
         ' are instance fields.
@@ -152,6 +152,7 @@ Partial Public Class FPDCLASSjH30   '(20180424)'
             ' the inner one.
             Throw New Exception("DJOY060018 " + ex.Message, ex)
         Finally
+            If IsNothing(sr) = False Then sr.Dispose()
             ' This also runs after an exception. With OUTCNT at -1 the loop never ran, so the
             ' empty file opened at the start is removed.
             If OUTCNT = -1 And File.Exists(gPATH) = True Then
