@@ -132,12 +132,14 @@ Partial Public Class FPDCLASSjH30
         keys5(0) = ""
         ary(0) = ""
 
+        Dim sw As System.IO.StreamWriter = Nothing
+
         DJOY060027 = False
 
         Try
 
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
-            Dim sw As New System.IO.StreamWriter(gPATH, False, enc)
+            sw = New System.IO.StreamWriter(gPATH, False, enc)
 
             For I As Integer = 0 To OUTCNT
 
@@ -211,6 +213,8 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY060027 " & ex.Message, ex)
 
         Finally
+
+            If sw IsNot Nothing Then sw.Dispose()
 
             If OUTCNT = -1 And IO.File.Exists(gPATH) Then IO.File.Delete(gPATH) Else JISCNT += OUTCNT
 
