@@ -144,6 +144,7 @@ Partial Public Class FPDCLASSjH30
                     SQL2 = SQL2 & " WHERE " & " t1.NENDO='" & WY.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & rs("tb1_TCD") _
                      & " AND t1.HCD=" & rs("tb1_HCD")
                     SQL2 = SQL2 & " AND t1.DIV=02"
+                    If rs2 IsNot Nothing Then rs2.Dispose()
                     rs2 = dbj.ExecuteSql2(SQL2)
                     ' Index 0 stays Nothing when JISY07002 has no row or J1191 is null.
                     Dim DJOY060031_FLD(1) As String
@@ -348,6 +349,7 @@ Partial Public Class FPDCLASSjH30
         Finally
             ' Closes the main reader whether the loop finished or threw.
             If rs IsNot Nothing Then rs.Dispose()
+            If rs2 IsNot Nothing Then rs2.Dispose()
         End Try
 
         ' Reached only after every row was formatted; zero matching rows also return True, with
