@@ -12,6 +12,7 @@ Partial Public Class FPDCLASSjH30
         Dim 出力行 As String = ""               ''　CSV出力
         Dim 種別 As String
         Dim i As Integer
+        Dim writer As StreamWriter = Nothing
 
         '種別 = 1:10本人　2:20本人　3:院内　4:院外
 
@@ -38,7 +39,7 @@ Partial Public Class FPDCLASSjH30
         Try
             '出力SJISテキストエンコード
             Dim enc As Encoding = Encoding.GetEncoding(932)
-            Dim writer As StreamWriter = New StreamWriter(gPATH, False, enc)
+            writer = New StreamWriter(gPATH, False, enc)
 
             ' OUTCNT is the last index, not a count. The loop runs OUTCNT + 1 times, and -1 means
             ' there are no records. JISYFDW needs at least that many columns in its second
@@ -172,6 +173,7 @@ Partial Public Class FPDCLASSjH30
             Next
 
             writer.Close()
+            DJOY060035 = True
 
         Catch ex As Exception
             ' The method name is prefixed and the original exception is kept as the inner
@@ -180,10 +182,13 @@ Partial Public Class FPDCLASSjH30
         Finally
             ' This runs even after an exception. The writer has already created the file, so with
             ' no records it is removed.
+            If writer IsNot Nothing Then
+                writer.Close()
+            End If
             If OUTCNT = -1 And File.Exists(gPATH) Then
                 File.Delete(gPATH)
-            Else
-                JISCNT = JISCNT + OUTCNT
+            ElseIf DJOY060035 Then
+                JISCNT = JISCNT + OUTCNT + 1
             End If
 
             If dr IsNot Nothing Then
