@@ -116,6 +116,8 @@ Partial Public Class FPDCLASSjH30
                         End If
                     End If
                     TOKKI_K_01 = TOKKI_01(0)
+                    ds1.Dispose()
+                    ds1 = Nothing
                     OUTCNT = OUTCNT + 1
                     ' Each ReDim Preserve copies the whole array to grow it by one row. Field
                     ' slots not assigned below stay Nothing.
@@ -195,9 +197,12 @@ Partial Public Class FPDCLASSjH30
             ' Prefixes the method name and keeps the original exception as InnerException.
             Throw New Exception("DJOY060041 " & Exp.Message.ToString, Exp)
         Finally
-            ' Only ds is disposed here.
+            ' Both readers are disposed here.
             If Not ds Is Nothing Then
                 ds.Dispose()
+            End If
+            If Not ds1 Is Nothing Then
+                ds1.Dispose()
             End If
         End Try
         ' Returns True even when no rows matched. Callers use OUTCNT, where -1 means empty.
