@@ -7,6 +7,7 @@ Partial Public Class FPDCLASSjH30
     Public Function DJOY060043(ByVal g開始年度 As String, ByVal g終了年度 As String, ByVal gPATH As String, ByVal gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ As String, ByVal gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ As String) As Boolean
 
         Dim dbReader As OdbcDataReader = Nothing
+        Dim sw As System.IO.StreamWriter = Nothing
         Dim csvRow As String = ""              'csvRow(記録1行分)
         ' These arrays are fields, so they are reset to drop rows from an earlier call.
         ReDim keys0(0)
@@ -28,7 +29,7 @@ Partial Public Class FPDCLASSjH30
 
             Dim lp_enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)   'Shift-JISを指定
             ' False overwrites any file already at gPATH.
-            Dim sw As New System.IO.StreamWriter(gPATH, False, lp_enc)                '引数のパスにファイルを書き込む
+            sw = New System.IO.StreamWriter(gPATH, False, lp_enc)                '引数のパスにファイルを書き込む
             ' OUTCNT is the last row index, not a count. With -1 the loop never runs.
             For cnt = 0 To OUTCNT
 
@@ -104,6 +105,7 @@ Partial Public Class FPDCLASSjH30
             ' exception.
             Throw New Exception("DJOY060043 " & ex.Message, ex)
         Finally
+            If sw IsNot Nothing Then sw.Dispose()
             ' This runs even after an exception. With no rows, it deletes the empty file the
             ' StreamWriter created.
             If OUTCNT = -1 And File.Exists(gPATH) Then
