@@ -37,11 +37,12 @@ Partial Public Class FPDCLASSjH30
 
 
         DJOY060055 = False
+        Dim sw As StreamWriter = Nothing
 
         Try
             Dim enc As Encoding = Encoding.GetEncoding(932)     '文字コード CP932（ANSI) = 932
             ' False overwrites any existing file at gPATH instead of appending to it.
-            Dim sw = New StreamWriter(gPATH, False, enc)
+            sw = New StreamWriter(gPATH, False, enc)
 
             ' OUTCNT is the last record index, not a count, so the bound is inclusive; -1 means no
             ' records and the loop body never runs.
@@ -360,6 +361,7 @@ Partial Public Class FPDCLASSjH30
             ' exception.
             Throw New Exception("DJOY060055 " & ex.Message, ex)
         Finally
+            If sw IsNot Nothing Then sw.Dispose()
             ' This runs in Finally, even after an exception. With no records the StreamWriter has
             ' still created an empty file, so that file is removed.
             If OUTCNT = -1 And System.IO.File.Exists(gPATH) Then
