@@ -11,6 +11,7 @@ Partial Public Class FPDCLASSjH30
                             ByVal gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ As String, ByVal gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ As String) As Boolean
         Dim odr As OdbcDataReader = Nothing
         Dim out As String = ""
+        Dim sw As StreamWriter = Nothing
         ' The key and line arrays are class fields, so they are reset on each call to drop rows
         ' left from an earlier run.
         ReDim keys0(0 To 0)
@@ -34,7 +35,7 @@ Partial Public Class FPDCLASSjH30
             Dim ecd As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
             ' Passing False overwrites any existing file, and the file is created even when no
             ' rows follow.
-            Dim sw As New StreamWriter(gPATH, False, ecd)
+            sw = New StreamWriter(gPATH, False, ecd)
             ' OUTCNT is the last row index, inclusive. A value of -1 means no rows, so the loop
             ' body never runs.
             For i As Integer = 0 To OUTCNT
@@ -138,6 +139,9 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             Throw New Exception("DJOY060065 " & ex.Message, ex)
         Finally
+            If sw IsNot Nothing Then
+                sw.Dispose()
+            End If
             ' A run with no rows deletes the empty file that the StreamWriter created. Because
             ' this sits in Finally, it also runs after a failure.
             If OUTCNT = -1 And System.IO.File.Exists(gPATH) = True Then
