@@ -2,7 +2,8 @@ Partial Public Class FPDCLASSjH30
 
     '   JIS様式番号　４　質問　
     Public Function DJIALL13(ByVal gFILE As String) As Boolean
-        ' Loads one fixed-width file into JISYFDW2 by character positions, appending after earlier
+        ' Loads one fixed-width file into JISYFDW2 by character positions (DJIY0701FAL first makes
+        ' the 84-byte name field 84 characters, so they match the byte layout), appending after earlier
         ' loads. Returns True only when at least one line was stored.
         Dim dataAll As String()
         Dim dataLine As String = ""
@@ -42,6 +43,7 @@ Partial Public Class FPDCLASSjH30
                 ' Empty lines are skipped, including the one a final CRLF leaves.
                 If dataAll(件数) = "" Then Continue For
                 dataLine = dataAll(件数)
+                dataLine = DJIY0701FAL(dataLine, Enc)
                 Ｌ件数 = Ｌ件数 + 1
 
                 ' All 201 fields are cleared first, so fields never set below read as "" rather
@@ -163,8 +165,10 @@ Partial Public Class FPDCLASSjH30
                 JISYFDW2(74, Ｌ件数 + 開始位置) = dataLine.Substring(958, 13).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                 JISYFDW2(75, Ｌ件数 + 開始位置) = dataLine.Substring(971, 13).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
             Next
-            ' When the first line is empty this returns False, even though the array may already
-            ' have been resized.
+            ' Columns reserved for skipped blank lines are dropped, so that a later load appends
+            ' right after the last record instead of after a gap.
+            If 開始位置 + Ｌ件数 >= 0 Then ReDim Preserve JISYFDW2(200, 開始位置 + Ｌ件数)
+            ' When no line was stored this returns False.
             If Ｌ件数 >= 0 Then
                 DJIALL13 = True
             End If
