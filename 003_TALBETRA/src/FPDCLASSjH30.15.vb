@@ -153,8 +153,7 @@ Partial Public Class FPDCLASSjH30
                     JISY05W1(56, iRECCNT2 + iRECCNT1) = sjisEnc.GetString(bytestrSJIS, 917, 13).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                 End If
             Next
-            ' iRECCNT2 stays -1 when the loop wrote nothing, for example when the first line is
-            ' empty. The result is then False even though Pos_Code was above zero.
+            ' iRECCNT2 stays -1 when the loop wrote nothing, and the result is then False.
             If iRECCNT2 >= 0 Then bRESULT = True
 
         Catch ex As Exception
