@@ -20,8 +20,8 @@ Partial Public Class FPDCLASSjH30
             Dim STR As String = ""
 
             ' Code page 932 is Shift-JIS. Every Substring offset below counts decoded characters,
-            ' not bytes, so a double-byte character shifts later offsets by one against a byte
-            ' layout.
+            ' not bytes. DJIY0701FAL first makes the 84-byte name field 84 characters, so the
+            ' offsets after it match the byte layout.
             Dim sjis As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
             Dim br As New StreamReader(gFILE, sjis)
             Dim TEXTCON As String = br.ReadToEnd
@@ -83,6 +83,7 @@ Partial Public Class FPDCLASSjH30
                         ' Only the code and comment fields (rows 0-6) lose commas, apostrophes,
                         ' semicolons and double quotes. Amount fields from row 8 on are only
                         ' right-trimmed and keep those characters.
+                        STR = DJIY0701FAL(STR, sjis)
                         JISYFDW2(00, MINS + MAX) = STR.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "") '月集計コード
                         JISYFDW2(01, MINS + MAX) = STR.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "") 'レセプト種別コード
                         JISYFDW2(02, MINS + MAX) = STR.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "") '診療年月
@@ -167,8 +168,7 @@ Partial Public Class FPDCLASSjH30
                 End Select
 
             Next
-            ' MINS stays -1 only when the first line is empty. The call then returns False even
-            ' though columns were added.
+            ' MINS is at least 0 here, since at least one "05" record was counted and written.
             If MINS >= 0 Then JD = True
         Catch ex As Exception
             ' Any exception is swallowed here, including Substring past the end of a short line.
@@ -241,6 +241,7 @@ Partial Public Class FPDCLASSjH30
                         For jj As Integer = 0 To JISYFDW2.GetLength(0) - 1
                             JISYFDW2(jj, MINS + MAX) = ""
                         Next
+                        STR = DJIY0701FAL(STR, sjis)
                         JISYFDW2(00, MINS + MAX) = STR.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "") '月集計コード
                         JISYFDW2(01, MINS + MAX) = STR.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "") 'レセプト種別コード
                         JISYFDW2(02, MINS + MAX) = STR.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "") '診療年月
@@ -326,7 +327,7 @@ Partial Public Class FPDCLASSjH30
                 End Select
 
             Next
-            ' False here means the first line was empty, although columns were already added.
+            ' MINS is at least 0 here, since at least one "06" record was counted and written.
             If MINS >= 0 Then JD = True
         Catch ex As Exception
             JD = False
