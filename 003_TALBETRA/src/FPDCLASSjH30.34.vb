@@ -64,6 +64,7 @@ Partial Public Class FPDCLASSjH30
                     Next
                     ' Fields 0 to 6 have commas, single quotes, semicolons and double quotes
                     ' removed. Fields from 8 on are only right-trimmed.
+                    sData = DJIY0701FAL(sData, enc)
                     JISYFDW2(0, dataCnt + cnt) = sData.Substring(0, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
 
                     JISYFDW2(1, dataCnt + cnt) = sData.Substring(2, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
@@ -174,8 +175,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW2(53, dataCnt + cnt) = sData.Substring(673, 13).TrimEnd()
                 End If
             Next ix
-            ' dataCnt stays -1 when nothing was filled, for example when the first line is empty,
-            ' and then the result is False.
+            ' dataCnt stays -1 when nothing was filled, and then the result is False.
             If dataCnt >= 0 Then
                 bRtn = True
             End If
@@ -236,6 +236,7 @@ Partial Public Class FPDCLASSjH30
                     For arrayX As Integer = 0 To JISYFDW2.GetLength(0) - 1
                         JISYFDW2(arrayX, dataCnt + cnt) = ""
                     Next
+                    sData = DJIY0701FAL(sData, enc)
                     JISYFDW2(0, dataCnt + cnt) = sData.Substring(0, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
 
                     JISYFDW2(1, dataCnt + cnt) = sData.Substring(2, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
