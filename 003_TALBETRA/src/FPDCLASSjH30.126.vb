@@ -80,13 +80,13 @@ Partial Public Class FPDCLASSjH30
                                      If(NENDOHCD = 12, JYOUI(40),
                                      If(NENDOHCD = 13, JYOUI(50),
                                      If(NENDOHCD = 14, JYOUI(60),
-                                     If(NENDOHCD = 15, JYOUT(0), " "))))))))))))))).Trim & "'"
-                            SQL = SQL & ",J0002 = '" & If(JOBUN.Trim <> "", JOBUN.Substring(0, 2).Trim(), "") & "'"
-                            SQL = SQL & ",J0003 = '" & If(JOBUN.Trim <> "", JOBUN.Substring(2, 2).Trim(), "") & "'"
-                            SQL = SQL & ",J0004 = '" & If(JOBUN.Trim <> "", JOBUN.Substring(4, 2).Trim(), "") & "'"
+                                     If(NENDOHCD = 15, JYOUT(0), " "))))))))))))))).Trim.Replace("'", "''") & "'"
+                            SQL = SQL & ",J0002 = '" & If(JOBUN.Trim <> "", Mid(JOBUN, 1, 2).Trim(), "").Replace("'", "''") & "'"
+                            SQL = SQL & ",J0003 = '" & If(JOBUN.Trim <> "", Mid(JOBUN, 3, 2).Trim(), "").Replace("'", "''") & "'"
+                            SQL = SQL & ",J0004 = '" & If(JOBUN.Trim <> "", Mid(JOBUN, 5, 2).Trim(), "").Replace("'", "''") & "'"
                             If gg.Trim <> "" And
                                JOBUN.Trim <> "" Then
-                                SQL = SQL & ",J0010 = '" & Refer("附表事業名", "中名称", "NENDO='" & NENDO & "' AND 区分=2 AND CD='" & JOBUN.Trim & "'") & "'"
+                                SQL = SQL & ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & NENDO & "' AND 区分=2 AND CD='" & JOBUN.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SQL = SQL & ",J0010 = ''"
                             End If
@@ -276,13 +276,13 @@ Partial Public Class FPDCLASSjH30
                                      If(NENDOHCD = 12, JYOUI(40),
                                      If(NENDOHCD = 13, JYOUI(50),
                                      If(NENDOHCD = 14, JYOUI(60),
-                                     If(NENDOHCD = 15, JYOUT(0), " "))))))))))))))).Trim & "'"
-                                SQL = SQL & ",'" & If(JOBUN.Trim <> "", JOBUN.Substring(0, 2).Trim(), "") & "'"
-                                SQL = SQL & ",'" & If(JOBUN.Trim <> "", JOBUN.Substring(2, 2).Trim(), "") & "'"
-                                SQL = SQL & ",'" & If(JOBUN.Trim <> "", JOBUN.Substring(4, 2).Trim(), "") & "'"
+                                     If(NENDOHCD = 15, JYOUT(0), " "))))))))))))))).Trim.Replace("'", "''") & "'"
+                                SQL = SQL & ",'" & If(JOBUN.Trim <> "", Mid(JOBUN, 1, 2).Trim(), "").Replace("'", "''") & "'"
+                                SQL = SQL & ",'" & If(JOBUN.Trim <> "", Mid(JOBUN, 3, 2).Trim(), "").Replace("'", "''") & "'"
+                                SQL = SQL & ",'" & If(JOBUN.Trim <> "", Mid(JOBUN, 5, 2).Trim(), "").Replace("'", "''") & "'"
                                 If gg.Trim <> "" And
                                    JOBUN.Trim <> "" Then
-                                    SQL = SQL & ", '" & Refer("附表事業名", "中名称", "NENDO='" & NENDO & "' AND 区分=2 AND CD='" & JOBUN.Trim & "'") & "'"
+                                    SQL = SQL & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & NENDO & "' AND 区分=2 AND CD='" & JOBUN.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                                 Else
                                     SQL = SQL & ",''"
                                 End If
