@@ -182,12 +182,12 @@ Partial Public Class FPDCLASSjH30
                                                       If(CDbl(div) = 15, wDATA2(50),
                                                       If(CDbl(div) = 16, wDATA2(60),
                                                       If(CDbl(div) = 17, wDATA3(0),
-                                                      If(CDbl(div) = 18, wDATA3(10), " "))))))))))))))))))).Trim & "'"   '--事業名
-                            sql = sql & ",J0002 = '" & (If(wj事業名.Trim <> "", wj事業名.Substring(0, 2).Trim, "")) & "'" '介護給付費等対象事業
-                            sql = sql & ",J0003 = '" & (If(wj事業名.Trim <> "", wj事業名.Substring(2, 2).Trim, "")) & "'" '介護予防給付費等対象事業
-                            sql = sql & ",J0004 = '" & (If(wj事業名.Trim <> "", wj事業名.Substring(4, 2).Trim, "")) & "'" '地域支援事業
+                                                      If(CDbl(div) = 18, wDATA3(10), " "))))))))))))))))))).Trim.Replace("'", "''") & "'"   '--事業名
+                            sql = sql & ",J0002 = '" & (If(wj事業名.Trim <> "", wj事業名.Substring(0, 2).Trim, "")).Replace("'", "''") & "'" '介護給付費等対象事業
+                            sql = sql & ",J0003 = '" & (If(wj事業名.Trim <> "", wj事業名.Substring(2, 2).Trim, "")).Replace("'", "''") & "'" '介護予防給付費等対象事業
+                            sql = sql & ",J0004 = '" & (If(wj事業名.Trim <> "", wj事業名.Substring(4, 2).Trim, "")).Replace("'", "''") & "'" '地域支援事業
                             If 年度.Trim <> "" And wj事業名.Trim <> "" Then
-                                sql = sql & ",J0010 = '" & Refer("附表事業名", "中名称", "NENDO='" & 年度8 & "' AND 区分=2 AND CD='" & wj事業名.Trim & "'") & "'"
+                                sql = sql & ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & 年度8 & "' AND 区分=2 AND CD='" & wj事業名.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 sql = sql & ",J0010 = ''"
                             End If
@@ -417,12 +417,12 @@ Partial Public Class FPDCLASSjH30
                                                       If(CDbl(div) = 15, wDATA2(50),
                                                       If(CDbl(div) = 16, wDATA2(60),
                                                       If(CDbl(div) = 17, wDATA3(0),
-                                                      If(CDbl(div) = 18, wDATA3(10), " "))))))))))))))))))).Trim & "'" '事業名
-                                sql = sql & ",'" & (If(wj事業名.Trim <> "", wj事業名.Substring(0, 2).Trim, "")) & "'" '介護給付費等対象事業
-                                sql = sql & ",'" & (If(wj事業名.Trim <> "", wj事業名.Substring(2, 2).Trim, "")) & "'" '介護予防給付費等対象事業
-                                sql = sql & ",'" & (If(wj事業名.Trim <> "", wj事業名.Substring(4, 2).Trim, "")) & "'" '地域支援事業
+                                                      If(CDbl(div) = 18, wDATA3(10), " "))))))))))))))))))).Trim.Replace("'", "''") & "'" '事業名
+                                sql = sql & ",'" & (If(wj事業名.Trim <> "", wj事業名.Substring(0, 2).Trim, "")).Replace("'", "''") & "'" '介護給付費等対象事業
+                                sql = sql & ",'" & (If(wj事業名.Trim <> "", wj事業名.Substring(2, 2).Trim, "")).Replace("'", "''") & "'" '介護予防給付費等対象事業
+                                sql = sql & ",'" & (If(wj事業名.Trim <> "", wj事業名.Substring(4, 2).Trim, "")).Replace("'", "''") & "'" '地域支援事業
                                 If 年度.Trim <> "" And wj事業名.Trim <> "" Then
-                                    sql = sql & ", '" & Refer("附表事業名", "中名称", "NENDO='" & 年度8 & "' AND 区分=2 AND CD='" & wj事業名.Trim & "'") & "'"
+                                    sql = sql & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & 年度8 & "' AND 区分=2 AND CD='" & wj事業名.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                                 Else
                                     sql = sql & ",''"
                                 End If
