@@ -135,11 +135,10 @@ Partial Public Class FPDCLASSjH30
                         Dim wDIV As String = h
                         Dim wTUKI As String = "000000"
                         ' The key is the year, six zeros, the prefecture parameter as given, the
-                        ' insurer text from column 2 as it stands, and a two-digit project number.
+                        ' insurer from column 2 as three digits, and a two-digit project number.
                         ' For example, 2030, "13", "123" and project 5 give "20300000001312305".
-                        ' Because column 2 is used unpadded here but padded in HCD, "12" and "012"
-                        ' give different keys.
-                        Dim wCHKKEY As String = wYYYY + wTUKI + wTCD + JISYFDW2(2, row) + Integer.Parse(wDIV).ToString("00")
+                        ' Column 2 is padded as in HCD, so "12" and "012" give the same key.
+                        Dim wCHKKEY As String = wYYYY + wTUKI + wTCD + Val(JISYFDW2(2, row)).ToString("000") + Integer.Parse(wDIV).ToString("00")
 
                         ' Rows whose insurer code fails the ワーク有 check against 保険者マスタ with SEL=1
                         ' are skipped for every project.
@@ -175,13 +174,12 @@ Partial Public Class FPDCLASSjH30
                             sql += ",CHKKEY = '" + wCHKKEY.Replace("'", "''") + "'"
                             sql += ",J0001 = '" + If(CDbl(wDIV) = 1, data(0), If(CDbl(wDIV) = 2, data(10), If(CDbl(wDIV) = 3, data(20), If(CDbl(wDIV) = 4, data(30), If(CDbl(wDIV) = 5, data(40), If(CDbl(wDIV) = 6, data(50), If(CDbl(wDIV) = 7, data(60), If(CDbl(wDIV) = 8, arytyuma(0), If(CDbl(wDIV) = 9, arytyuma(10), If(CDbl(wDIV) = 10, arytyumb(0), If(CDbl(wDIV) = 11, arytyumb(10), If(CDbl(wDIV) = 12, arytyumb(20), If(CDbl(wDIV) = 13, arytyumb(30), If(CDbl(wDIV) = 14, arytyumb(40), If(CDbl(wDIV) = 15, arytyumb(50), If(CDbl(wDIV) = 16, arytyumb(60), If(CDbl(wDIV) = 17, arytyumc(0), If(CDbl(wDIV) = 18, arytyumc(10), " ")))))))))))))))))).Trim.Replace("'", "''") + "'"
                             ' 事業CD
-                            sql += ",J0002 = '" + If(strJigyomei.Trim <> "", strJigyomei.Substring(0, 2).Trim, "").Replace("'", "''") + "'"
+                            sql += ",J0002 = '" + If(strJigyomei.Trim <> "", Mid(strJigyomei, 1, 2).Trim, "").Replace("'", "''") + "'"
                             ' J0002 to J0004 are characters 1-2, 3-4 and 5-6 of the untrimmed
                             ' value. For example, "AB12CD" gives "AB", "12" and "CD". A non-blank
-                            ' value shorter than six characters makes Substring throw, which ends
-                            ' the whole run through the Catch.
-                            sql += ",J0003 = '" + If(strJigyomei.Trim <> "", strJigyomei.Substring(2, 2).Trim, "").Replace("'", "''") + "'"
-                            sql += ",J0004 = '" + If(strJigyomei.Trim <> "", strJigyomei.Substring(4, 2).Trim, "").Replace("'", "''") + "'"
+                            ' value shorter than six characters gives shorter or empty parts.
+                            sql += ",J0003 = '" + If(strJigyomei.Trim <> "", Mid(strJigyomei, 3, 2).Trim, "").Replace("'", "''") + "'"
+                            sql += ",J0004 = '" + If(strJigyomei.Trim <> "", Mid(strJigyomei, 5, 2).Trim, "").Replace("'", "''") + "'"
 
                             ' 事業名
                             If strNENDO.Trim <> "" And strJigyomei.Trim <> "" Then
@@ -261,9 +259,9 @@ Partial Public Class FPDCLASSjH30
                                 ' 事業名
                                 sql += ", '" + If(CDbl(wDIV) = 1, data(0), If(CDbl(wDIV) = 2, data(10), If(CDbl(wDIV) = 3, data(20), If(CDbl(wDIV) = 4, data(30), If(CDbl(wDIV) = 5, data(40), If(CDbl(wDIV) = 6, data(50), If(CDbl(wDIV) = 7, data(60), If(CDbl(wDIV) = 8, arytyuma(0), If(CDbl(wDIV) = 9, arytyuma(10), If(CDbl(wDIV) = 10, arytyumb(0), If(CDbl(wDIV) = 11, arytyumb(10), If(CDbl(wDIV) = 12, arytyumb(20), If(CDbl(wDIV) = 13, arytyumb(30), If(CDbl(wDIV) = 14, arytyumb(40), If(CDbl(wDIV) = 15, arytyumb(50), If(CDbl(wDIV) = 16, arytyumb(60), If(CDbl(wDIV) = 17, arytyumc(0), If(CDbl(wDIV) = 18, arytyumc(10), " ")))))))))))))))))).Trim.Replace("'", "''") + "'"
                                 ' 事業CD
-                                sql += ",'" + If(strJigyomei.Trim <> "", strJigyomei.Substring(0, 2).Trim, "").Replace("'", "''") + "'"
-                                sql += ",'" + If(strJigyomei.Trim <> "", strJigyomei.Substring(2, 2).Trim, "").Replace("'", "''") + "'"
-                                sql += ",'" + If(strJigyomei.Trim <> "", strJigyomei.Substring(4, 2).Trim, "").Replace("'", "''") + "'"
+                                sql += ",'" + If(strJigyomei.Trim <> "", Mid(strJigyomei, 1, 2).Trim, "").Replace("'", "''") + "'"
+                                sql += ",'" + If(strJigyomei.Trim <> "", Mid(strJigyomei, 3, 2).Trim, "").Replace("'", "''") + "'"
+                                sql += ",'" + If(strJigyomei.Trim <> "", Mid(strJigyomei, 5, 2).Trim, "").Replace("'", "''") + "'"
                                 ' As in the update, the lookup here uses the trimmed code.
                                 If strNENDO.Trim <> "" And strJigyomei.Trim <> "" Then
                                     ' 事業名
