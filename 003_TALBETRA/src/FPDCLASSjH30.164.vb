@@ -55,7 +55,7 @@ Partial Public Class FPDCLASSjH30
                         fTCD = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                         fDIV = CStr(iDiv)
                         fKBN = g区分
-                        fKEY = DateTime.Parse(fNEN).ToString("yyyy") + "000000" + fTCD + JISYFDW2(2, j) + Integer.Parse(fDIV).ToString("00")
+                        fKEY = DateTime.Parse(fNEN).ToString("yyyy") + "000000" + fTCD + Val(JISYFDW2(2, j)).ToString("000") + Integer.Parse(fDIV).ToString("00")
 
                         If ワーク有(JISYFDW2(2, j), "保険者マスタ", "HCD", "SEL=1") Then
                             Dim rRYO() As String = ワーク参照1("JISYFDW2", "DATA[]", "様式=" + g様式 + " AND REC=02 AND NENDO=" + JISYFDW2(0, j) + " AND TCD=" + JISYFDW2(1, j) + " AND HCD=" + JISYFDW2(2, j), j + 1)
@@ -74,12 +74,12 @@ Partial Public Class FPDCLASSjH30
                             SQLSTR += ",DIV = " + CStr(iDiv)
                             SQLSTR += ",KBN = '" + g区分 + "'"
                             SQLSTR += ",CHKKEY = '" + fKEY + "'"
-                            SQLSTR += ",J0001 = '" + JIG.Trim + "'"
-                            SQLSTR += ",J0002 = '" + If(JIG.Trim <> "", JIG.Substring(0, 2).Trim, "") + "'"
-                            SQLSTR += ",J0003 = '" + If(JIG.Trim <> "", JIG.Substring(2, 2).Trim, "") + "'"
-                            SQLSTR += ",J0004 = '" + If(JIG.Trim <> "", JIG.Substring(4, 2).Trim, "") + "'"
+                            SQLSTR += ",J0001 = '" + JIG.Trim.Replace("'", "''") + "'"
+                            SQLSTR += ",J0002 = '" + If(JIG.Trim <> "", Mid(JIG, 1, 2).Trim.Replace("'", "''"), "") + "'"
+                            SQLSTR += ",J0003 = '" + If(JIG.Trim <> "", Mid(JIG, 3, 2).Trim.Replace("'", "''"), "") + "'"
+                            SQLSTR += ",J0004 = '" + If(JIG.Trim <> "", Mid(JIG, 5, 2).Trim.Replace("'", "''"), "") + "'"
                             If fYMD.Trim <> "" And JIG.Trim <> "" Then
-                                SQLSTR += ",J0010 = '" + Refer("附表事業名", "中名称", "NENDO='" + fNEN + "' AND 区分=2 AND CD='" + JIG.Trim + "'") + "'"
+                                SQLSTR += ",J0010 = '" + Replace(Refer("附表事業名", "中名称", "NENDO='" + fNEN + "' AND 区分=2 AND CD='" + JIG.Trim.Replace("'", "''") + "'"), "'", "''") + "'"
                             Else
                                 SQLSTR += ",J0010 = ''"
                             End If
@@ -132,12 +132,12 @@ Partial Public Class FPDCLASSjH30
                                 SQLSTR += "," + CStr(iDiv)
                                 SQLSTR += ", '" + g区分 + "'"
                                 SQLSTR += ",'" + fKEY + "'"
-                                SQLSTR += ", '" + JIG.Trim + "'"
-                                SQLSTR += ",'" + If(JIG.Trim <> "", JIG.Substring(0, 2).Trim, "") + "'"
-                                SQLSTR += ",'" + If(JIG.Trim <> "", JIG.Substring(2, 2).Trim, "") + "'"
-                                SQLSTR += ",'" + If(JIG.Trim <> "", JIG.Substring(4, 2).Trim, "") + "'"
+                                SQLSTR += ", '" + JIG.Trim.Replace("'", "''") + "'"
+                                SQLSTR += ",'" + If(JIG.Trim <> "", Mid(JIG, 1, 2).Trim.Replace("'", "''"), "") + "'"
+                                SQLSTR += ",'" + If(JIG.Trim <> "", Mid(JIG, 3, 2).Trim.Replace("'", "''"), "") + "'"
+                                SQLSTR += ",'" + If(JIG.Trim <> "", Mid(JIG, 5, 2).Trim.Replace("'", "''"), "") + "'"
                                 If fYMD.Trim <> "" And JIG.Trim <> "" Then
-                                    SQLSTR += ", '" + Refer("附表事業名", "中名称", "NENDO='" + fNEN + "' AND 区分=2 AND CD='" + JIG.Trim + "'") + "'"
+                                    SQLSTR += ", '" + Replace(Refer("附表事業名", "中名称", "NENDO='" + fNEN + "' AND 区分=2 AND CD='" + JIG.Trim.Replace("'", "''") + "'"), "'", "''") + "'"
                                 Else
                                     SQLSTR += ",''"
                                 End If
