@@ -37,7 +37,7 @@ Partial Public Class FPDCLASSjH30
                         Dim jTCD As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                         Dim jDIV As String = div
 
-                        Dim jCHKKEY As String = DateTime.Parse(WDATE).ToString("yyyy") + "000000" + jTCD + JISYFDW2(2, i) + Integer.Parse(jDIV).ToString("00")
+                        Dim jCHKKEY As String = DateTime.Parse(WDATE).ToString("yyyy") + "000000" + jTCD + Val(JISYFDW2(2, i)).ToString("000") + Integer.Parse(jDIV).ToString("00")
 
                         If ワーク有(JISYFDW2(2, i), "保険者マスタ", "HCD", "SEL=1") = True Then
                             Dim wH As String() = New String() {JISYFDW2(8, i), JISYFDW2(9, i), JISYFDW2(10, i), JISYFDW2(11, i), JISYFDW2(12, i), JISYFDW2(13, i), JISYFDW2(14, i), JISYFDW2(15, i), JISYFDW2(16, i), JISYFDW2(17, i), _
@@ -65,12 +65,12 @@ Partial Public Class FPDCLASSjH30
                             SQLSTRING &= ",DIV = " & div
                             SQLSTRING &= ",CHKKEY = '" & jCHKKEY & "'"
                             SQLSTRING &= ",J0001 = '" & If(Val(jDIV) = 19, wH(0), If(Val(jDIV) = 20, wH(9), If(Val(jDIV) = 21, wH(18), If(Val(jDIV) = 22, wH(27), If(Val(jDIV) = 23, wH(36), If(Val(jDIV) = 24, wH(45), If(Val(jDIV) = 25, wH(54), If(Val(jDIV) = 26, wH1(0), If(Val(jDIV) = 27, wH1(9), _
-                                           If(Val(jDIV) = 28, wH2(0), If(Val(jDIV) = 29, wH2(9), If(Val(jDIV) = 30, wH2(18), If(Val(jDIV) = 31, wH2(27), If(Val(jDIV) = 32, wH2(36), If(Val(jDIV) = 33, wH2(45), If(Val(jDIV) = 34, wH2(54), If(Val(jDIV) = 35, wH3(0), If(Val(jDIV) = 36, wH3(9), " ")))))))))))))))))).Trim & "'"
-                            SQLSTRING &= ",J0002 = '" & If(J0010.Trim <> "", J0010.Substring(0, 2).Trim, "") & "'"
-                            SQLSTRING &= ",J0003 = '" & If(J0010.Trim <> "", J0010.Substring(2, 2).Trim, "") & "'"
-                            SQLSTRING &= ",J0004 = '" & If(J0010.Trim <> "", J0010.Substring(4, 2).Trim, "") & "'"
+                                           If(Val(jDIV) = 28, wH2(0), If(Val(jDIV) = 29, wH2(9), If(Val(jDIV) = 30, wH2(18), If(Val(jDIV) = 31, wH2(27), If(Val(jDIV) = 32, wH2(36), If(Val(jDIV) = 33, wH2(45), If(Val(jDIV) = 34, wH2(54), If(Val(jDIV) = 35, wH3(0), If(Val(jDIV) = 36, wH3(9), " ")))))))))))))))))).Trim.Replace("'", "''") & "'"
+                            SQLSTRING &= ",J0002 = '" & If(J0010.Trim <> "", Mid(J0010, 1, 2).Trim, "").Replace("'", "''") & "'"
+                            SQLSTRING &= ",J0003 = '" & If(J0010.Trim <> "", Mid(J0010, 3, 2).Trim, "").Replace("'", "''") & "'"
+                            SQLSTRING &= ",J0004 = '" & If(J0010.Trim <> "", Mid(J0010, 5, 2).Trim, "").Replace("'", "''") & "'"
                             If NENDO.Trim <> "" And J0010.Trim <> "" Then
-                                SQLSTRING &= ",J0010 = '" & Refer("附表事業名", "中名称", "NENDO='" & WDATE & "' AND " & "区分=2" & " AND " & "CD='" & J0010.Trim & "'") & "'"
+                                SQLSTRING &= ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & WDATE & "' AND " & "区分=2" & " AND " & "CD='" & J0010.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SQLSTRING &= ",J0010 = ''"
                             End If
@@ -123,12 +123,12 @@ Partial Public Class FPDCLASSjH30
                                 SQLSTRING &= "," & div
                                 SQLSTRING &= ",'" & jCHKKEY & "'"
                                 SQLSTRING &= ", '" & If(Val(jDIV) = 19, wH(0), If(Val(jDIV) = 20, wH(9), If(Val(jDIV) = 21, wH(18), If(Val(jDIV) = 22, wH(27), If(Val(jDIV) = 23, wH(36), If(Val(jDIV) = 24, wH(45), If(Val(jDIV) = 25, wH(54), If(Val(jDIV) = 26, wH1(0), If(Val(jDIV) = 27, wH1(9), _
-                                           If(Val(jDIV) = 28, wH2(0), If(Val(jDIV) = 29, wH2(9), If(Val(jDIV) = 30, wH2(18), If(Val(jDIV) = 31, wH2(27), If(Val(jDIV) = 32, wH2(36), If(Val(jDIV) = 33, wH2(45), If(Val(jDIV) = 34, wH2(54), If(Val(jDIV) = 35, wH3(0), If(Val(jDIV) = 36, wH3(9), " ")))))))))))))))))).Trim & "'"
-                                SQLSTRING &= ",'" & If(J0010.Trim <> "", J0010.Substring(0, 2).Trim, "") & "'"
-                                SQLSTRING &= ",'" & If(J0010.Trim <> "", J0010.Substring(2, 2).Trim, "") & "'"
-                                SQLSTRING &= ",'" & If(J0010.Trim <> "", J0010.Substring(4, 2).Trim, "") & "'"
+                                           If(Val(jDIV) = 28, wH2(0), If(Val(jDIV) = 29, wH2(9), If(Val(jDIV) = 30, wH2(18), If(Val(jDIV) = 31, wH2(27), If(Val(jDIV) = 32, wH2(36), If(Val(jDIV) = 33, wH2(45), If(Val(jDIV) = 34, wH2(54), If(Val(jDIV) = 35, wH3(0), If(Val(jDIV) = 36, wH3(9), " ")))))))))))))))))).Trim.Replace("'", "''") & "'"
+                                SQLSTRING &= ",'" & If(J0010.Trim <> "", Mid(J0010, 1, 2).Trim, "").Replace("'", "''") & "'"
+                                SQLSTRING &= ",'" & If(J0010.Trim <> "", Mid(J0010, 3, 2).Trim, "").Replace("'", "''") & "'"
+                                SQLSTRING &= ",'" & If(J0010.Trim <> "", Mid(J0010, 5, 2).Trim, "").Replace("'", "''") & "'"
                                 If NENDO.Trim <> "" And J0010.Trim <> "" Then
-                                    SQLSTRING &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & WDATE & "' AND " & "区分=2" & " AND " & "CD='" & J0010.Trim & "'") & "'"
+                                    SQLSTRING &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & WDATE & "' AND " & "区分=2" & " AND " & "CD='" & J0010.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                                 Else
                                     SQLSTRING &= ",''"
                                 End If
