@@ -38,7 +38,7 @@ Partial Public Class FPDCLASSjH30
                         gNENDO <= g終了年度 Then
                         Dim gTCD As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                         Dim gDIV As String = ii
-                        Dim gCHKKEY As String = DateTime.Parse(gNENDO).ToString("yyyy") + "000000" + gTCD + JISYFDW2(2, i) + Integer.Parse(gDIV).ToString("00")
+                        Dim gCHKKEY As String = DateTime.Parse(gNENDO).ToString("yyyy") + "000000" + gTCD + Val(JISYFDW2(2, i)).ToString("000") + Integer.Parse(gDIV).ToString("00")
 
                         If ワーク有(JISYFDW2(2, i), "保険者マスタ", "HCD", "SEL=1") Then
                             Dim wf() As String = {JISYFDW2(8, i), JISYFDW2(9, i), JISYFDW2(10, i), JISYFDW2(11, i), JISYFDW2(12, i), JISYFDW2(13, i), JISYFDW2(14, i), JISYFDW2(15, i), JISYFDW2(16, i), JISYFDW2(17, i), JISYFDW2(18, i), JISYFDW2(19, i), JISYFDW2(20, i), JISYFDW2(21, i), JISYFDW2(22, i), JISYFDW2(23, i), JISYFDW2(24, i), JISYFDW2(25, i), JISYFDW2(26, i), JISYFDW2(27, i), JISYFDW2(28, i), JISYFDW2(29, i), JISYFDW2(30, i), JISYFDW2(31, i), JISYFDW2(32, i), JISYFDW2(33, i), JISYFDW2(34, i), JISYFDW2(35, i), JISYFDW2(36, i), JISYFDW2(37, i), JISYFDW2(38, i), JISYFDW2(39, i), JISYFDW2(40, i), JISYFDW2(41, i), JISYFDW2(42, i), JISYFDW2(43, i), JISYFDW2(44, i), JISYFDW2(45, i), JISYFDW2(46, i), JISYFDW2(47, i), JISYFDW2(48, i), JISYFDW2(49, i), JISYFDW2(50, i), JISYFDW2(51, i), JISYFDW2(52, i), JISYFDW2(53, i), JISYFDW2(54, i), JISYFDW2(55, i), JISYFDW2(56, i), JISYFDW2(57, i), JISYFDW2(58, i), JISYFDW2(59, i), JISYFDW2(60, i), JISYFDW2(61, i), JISYFDW2(62, i), JISYFDW2(63, i), JISYFDW2(64, i), JISYFDW2(65, i), JISYFDW2(66, i), JISYFDW2(67, i), JISYFDW2(68, i), JISYFDW2(69, i), JISYFDW2(70, i), JISYFDW2(71, i), JISYFDW2(72, i), JISYFDW2(73, i), JISYFDW2(74, i), JISYFDW2(75, i), JISYFDW2(76, i), JISYFDW2(77, i), JISYFDW2(78, i), JISYFDW2(79, i), JISYFDW2(80, i), JISYFDW2(81, i), JISYFDW2(82, i), JISYFDW2(83, i), JISYFDW2(84, i), JISYFDW2(85, i), JISYFDW2(86, i), JISYFDW2(87, i)}
@@ -53,12 +53,12 @@ Partial Public Class FPDCLASSjH30
                             SQL = SQL & ",HCD = " & Val(JISYFDW2(2, i)).ToString("000")
                             SQL = SQL & ",DIV = " & ii
                             SQL = SQL & ",CHKKEY = '" & gCHKKEY & "'"
-                            SQL = SQL & ",J0001 = '" & If(gDIV = 10, wf(0), If(gDIV = 11, wf(10), If(gDIV = 12, wf(20), If(gDIV = 13, wf(30), If(gDIV = 14, wf(40), If(gDIV = 15, wf(50), If(gDIV = 16, wf(60), " "))))))).Trim & "'" '事業
-                            SQL = SQL & ",J0002 = '" & If(J0001.Trim <> "", J0001.Substring(0, 2).Trim, "") & "'" '件数
-                            SQL = SQL & ",J0003 = '" & If(J0001.Trim <> "", J0001.Substring(2, 2).Trim, "") & "'" '件数ｻﾌｨｯｸｽ
-                            SQL = SQL & ",J0004 = '" & If(J0001.Trim <> "", J0001.Substring(4, 2).Trim, "") & "'" '件数コード
+                            SQL = SQL & ",J0001 = '" & If(gDIV = 10, wf(0), If(gDIV = 11, wf(10), If(gDIV = 12, wf(20), If(gDIV = 13, wf(30), If(gDIV = 14, wf(40), If(gDIV = 15, wf(50), If(gDIV = 16, wf(60), " "))))))).Trim.Replace("'", "''") & "'" '事業
+                            SQL = SQL & ",J0002 = '" & If(J0001.Trim <> "", Mid(J0001, 1, 2).Trim.Replace("'", "''"), "") & "'" '件数
+                            SQL = SQL & ",J0003 = '" & If(J0001.Trim <> "", Mid(J0001, 3, 2).Trim.Replace("'", "''"), "") & "'" '件数ｻﾌｨｯｸｽ
+                            SQL = SQL & ",J0004 = '" & If(J0001.Trim <> "", Mid(J0001, 5, 2).Trim.Replace("'", "''"), "") & "'" '件数コード
                             If nend.Trim <> "" And J0001.Trim <> "" Then
-                                SQL = SQL & ",J0010 = '" & Refer("附表事業名", "中名称", "NENDO='" & gNENDO & "' AND 区分=2 AND CD='" & J0001.Trim & "'") & "'" '事業名
+                                SQL = SQL & ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & gNENDO & "' AND 区分=2 AND CD='" & J0001.Trim.Replace("'", "''") & "'"), "'", "''") & "'" '事業名
                             Else
                                 SQL = SQL & ",J0010 = ''" '事業名
                             End If
@@ -109,12 +109,12 @@ Partial Public Class FPDCLASSjH30
                                 SQL = SQL & "," & Val(JISYFDW2(2, i)).ToString("000")
                                 SQL = SQL & "," & ii
                                 SQL = SQL & ",'" & gCHKKEY & "'"
-                                SQL = SQL & ", '" & If(gDIV = 10, wf(0), If(gDIV = 11, wf(10), If(gDIV = 12, wf(20), If(gDIV = 13, wf(30), If(gDIV = 14, wf(40), If(gDIV = 15, wf(50), If(gDIV = 16, wf(60), " "))))))).Trim & "'" '事業
-                                SQL = SQL & ",'" & If(J0001.Trim <> "", J0001.Substring(0, 2).Trim, "") & "'" '件数
-                                SQL = SQL & ",'" & If(J0001.Trim <> "", J0001.Substring(2, 2).Trim, "") & "'" '件数ｻﾌｨｯｸｽ
-                                SQL = SQL & ",'" & If(J0001.Trim <> "", J0001.Substring(4, 2).Trim, "") & "'" '件数コード
+                                SQL = SQL & ", '" & If(gDIV = 10, wf(0), If(gDIV = 11, wf(10), If(gDIV = 12, wf(20), If(gDIV = 13, wf(30), If(gDIV = 14, wf(40), If(gDIV = 15, wf(50), If(gDIV = 16, wf(60), " "))))))).Trim.Replace("'", "''") & "'" '事業
+                                SQL = SQL & ",'" & If(J0001.Trim <> "", Mid(J0001, 1, 2).Trim.Replace("'", "''"), "") & "'" '件数
+                                SQL = SQL & ",'" & If(J0001.Trim <> "", Mid(J0001, 3, 2).Trim.Replace("'", "''"), "") & "'" '件数ｻﾌｨｯｸｽ
+                                SQL = SQL & ",'" & If(J0001.Trim <> "", Mid(J0001, 5, 2).Trim.Replace("'", "''"), "") & "'" '件数コード
                                 If nend.Trim <> "" And J0001.Trim <> "" Then
-                                    SQL = SQL & ", '" & Refer("附表事業名", "中名称", "NENDO='" & gNENDO & "' AND 区分=2 AND CD='" & J0001.Trim & "'") & "'" '事業名
+                                    SQL = SQL & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & gNENDO & "' AND 区分=2 AND CD='" & J0001.Trim.Replace("'", "''") & "'"), "'", "''") & "'" '事業名
                                 Else
                                     SQL = SQL & ",''" '事業名
                                 End If
