@@ -11,6 +11,7 @@ Partial Public Class FPDCLASSjH30
         DJOK04040B = False
 
         Dim jrs As System.Data.Odbc.OdbcDataReader = Nothing
+        Dim FILE_4B As System.IO.StreamWriter = Nothing
         Dim SQLs As String = ""
         Dim D As String = ""
 
@@ -72,7 +73,7 @@ Partial Public Class FPDCLASSjH30
             Dim sjisEnc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
 
             ' False overwrites any existing file at gPATH.
-            Dim FILE_4B As New System.IO.StreamWriter(gPATH, False, sjisEnc)
+            FILE_4B = New System.IO.StreamWriter(gPATH, False, sjisEnc)
             ' OUTCNT is reset per call so the Finally block judges only this call's output.
             OUTCNT = 0
 
@@ -140,6 +141,7 @@ Partial Public Class FPDCLASSjH30
 
             ' The Finally block runs even after an exception: a file with no records written is
             ' deleted, otherwise this call's count is added to JISCNT, which is never reset here.
+            If FILE_4B IsNot Nothing Then FILE_4B.Dispose()
             If OUTCNT = 0 And System.IO.File.Exists(gPATH) = True Then
                 System.IO.File.Delete(gPATH)
             Else
