@@ -157,16 +157,17 @@ Partial Public Class FPDCLASSjH30
         WW_TXT = WW_TXT & " ORDER BY TCD ASC , HCD ASC "
 
         fn_return = False
+        Dim objFS As System.IO.StreamWriter = Nothing
 
         Try
-
-            ' Code page 932 is Shift-JIS. False overwrites any existing file at gPATH.
-            Dim WW_ENCODE As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
-            Dim objFS As New System.IO.StreamWriter(gPATH, False, WW_ENCODE)
 
             ' OUTCNT counts the rows of this call only and decides in Finally whether the file is
             ' kept.
             OUTCNT = 0
+
+            ' Code page 932 is Shift-JIS. False overwrites any existing file at gPATH.
+            Dim WW_ENCODE As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
+            objFS = New System.IO.StreamWriter(gPATH, False, WW_ENCODE)
 
             JISDR = dbj.ExecuteSql2(WW_TXT)
 
@@ -304,6 +305,7 @@ Partial Public Class FPDCLASSjH30
             ' Finally also runs after an exception. If no row was written, the file is removed, so
             ' zero rows never leaves an empty file behind. Otherwise the rows written so far are
             ' added to JISCNT, the running total over calls.
+            If objFS IsNot Nothing Then objFS.Close()
             If OUTCNT = 0 And File.Exists(gPATH) Then
                 File.Delete(gPATH)
             Else
