@@ -6,6 +6,7 @@ Partial Public Class FPDCLASSjH30
     '****************************
     Public Function DJOK0405B(g開始年度 As String, g終了年度 As String, gPATH As String, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ As String, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ As String) As Boolean
         Dim DAB As System.Data.Odbc.OdbcDataReader = Nothing
+        Dim writer As System.IO.StreamWriter = Nothing
 
         Dim SOURCE As String = ""
         Dim RecDATA As String = ""
@@ -72,7 +73,7 @@ Partial Public Class FPDCLASSjH30
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
             ' Any existing file is overwritten. The file is created before the query runs, which
             ' is why an empty result is removed in Finally.
-            Dim writer As New System.IO.StreamWriter(gPATH, False, enc)
+            writer = New System.IO.StreamWriter(gPATH, False, enc)
 
             OUTCNT = 0
 
@@ -144,11 +145,15 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             ' The method name is added to the message, and the cause is kept as the inner
             ' exception.
+            OUTCNT = 0
             Throw New System.Exception("DJOK0405B " & ex.Message, ex)
         Finally
-            ' Runs even when an exception is thrown. A file with no records is deleted, so an
-            ' empty export leaves no file. Otherwise this call's count is added to JISCNT, which
-            ' keeps a running total across calls and is never reset here.
+            ' Runs even when an exception is thrown. A file with no records, or from a failed
+            ' export, is deleted, so an empty export leaves no file. Otherwise this call's count
+            ' is added to JISCNT, which keeps a running total across calls and is never reset here.
+            If writer IsNot Nothing Then
+                writer.Close()
+            End If
             If OUTCNT = 0 And System.IO.File.Exists(gPATH) = True Then
                 System.IO.File.Delete(gPATH)
             Else
