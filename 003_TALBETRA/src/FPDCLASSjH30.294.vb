@@ -174,12 +174,13 @@ Partial Public Class FPDCLASSjH30
         keys5(0) = ""
         ary(0) = ""
         DJON0C018 = False
+        Dim writer As StreamWriter = Nothing
         Try
             'ファイル作成
             'テキスト書き込み
             Dim encoding As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
             ' Code page 932 is Shift-JIS. False overwrites any existing file at gPATH.
-            Dim writer As New StreamWriter(gPATH, False, encoding)
+            writer = New StreamWriter(gPATH, False, encoding)
             ' With OUTCNT at -1 this loop does nothing and the file stays empty.
             For CNT As Integer = 0 To OUTCNT Step 1
                 ' An insurer with an OLDHCD is written and sorted under that old code instead
@@ -306,11 +307,15 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJON0C018 " + ex.Message, ex)
 
         Finally
+            If IsNothing(writer) = False Then
+                writer.Dispose()
+                writer = Nothing
+            End If
             'ＤＢData Close
             If OUTCNT = -1 And File.Exists(gPATH) Then
                 File.Delete(gPATH)
             Else
-                JISCNT += OUTCNT
+                JISCNT += OUTCNT + 1
             End If
             If IsNothing(wkDr) = False Then
                 wkDr.Dispose()
