@@ -104,15 +104,14 @@ Partial Public Class FPDCLASSjH30
         sSQL += " ORDER BY TCD ASC , HCD ASC "
         '
         DJON0C02 = False
+        ' Reset here so that the count used in Finally covers only this call.
+        OUTCNT = 0
         Try
             ' Code page 932 is Shift-JIS.
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
             ' False overwrites any existing file. The file is opened before the query runs, which
             ' is why Finally has to delete it when no row is written.
             sw = New System.IO.StreamWriter(gPATH, False, enc)
-
-            ' Reset here so that the count used in Finally covers only this call.
-            OUTCNT = 0
 
             PF縦D = dbj.ExecuteSql2(sSQL)
             ' With no rows nothing is written, OUTCNT stays 0 and the empty file is deleted.
@@ -499,7 +498,7 @@ Partial Public Class FPDCLASSjH30
             ' written file and still adds the rows written so far to JISCNT. Only a file with no
             ' rows is removed. The writer is closed first because the open handle would otherwise
             ' block the delete.
-            If OUTCNT = 0 And System.IO.File.Exists(gPATH) = True Then
+            If OUTCNT = 0 And sw IsNot Nothing And System.IO.File.Exists(gPATH) = True Then
                 System.IO.File.Delete(gPATH)
             Else
                 JISCNT = JISCNT + OUTCNT
