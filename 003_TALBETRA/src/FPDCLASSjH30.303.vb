@@ -10,6 +10,7 @@ Partial Public Class FPDCLASSjH30
         Dim DREADER11 As OdbcDataReader = Nothing
         Dim SQL As String = ""
         Dim OUTDATA As String = ""
+        Dim sw As System.IO.StreamWriter = Nothing
 
         SQL = "select "
         SQL += " tb1.NENDO as tb1_NENDO"
@@ -85,7 +86,7 @@ Partial Public Class FPDCLASSjH30
             Dim cEncoding As System.Text.Encoding
             cEncoding = System.Text.Encoding.GetEncoding(932) 'Shift_JIS
             ' False overwrites any existing file at gPATH.
-            Dim sw As New System.IO.StreamWriter(gPATH, False, cEncoding)
+            sw = New System.IO.StreamWriter(gPATH, False, cEncoding)
             ' OUTCNT counts this call only and decides in Finally whether the file is kept.
             OUTCNT = 0
             DREADER11 = dbj.ExecuteSql2(SQL)
@@ -270,12 +271,17 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             ' The method name is prefixed to the message, and the original exception is kept as
             ' the inner exception.
+            OUTCNT = 0
             Throw New Exception("DJON0C0B " & ex.Message, ex)
         Finally
 
-            ' This runs even after an exception. When no record was written, including when the
+            ' This runs even after an exception. When no record was written, or an exception
+            ' occurred, including when the
             ' query returned no rows, the file is deleted. Otherwise the count is added to JISCNT,
             ' which is never reset here and so totals across calls.
+            If sw IsNot Nothing Then
+                sw.Close()
+            End If
             If OUTCNT = 0 And System.IO.File.Exists(gPATH) Then
                 System.IO.File.Delete(gPATH)
             Else
