@@ -11,6 +11,7 @@ Partial Public Class FPDCLASSjH30
         Dim wstrsql As String
 
         Dim rsBody As System.Data.Odbc.OdbcDataReader = Nothing
+        Dim ostm As System.IO.StreamWriter = Nothing
 
         SetData = ""
         wstrsql = ""
@@ -113,7 +114,7 @@ Partial Public Class FPDCLASSjH30
             Dim enc As System.Text.Encoding =
                 System.Text.Encoding.GetEncoding(932)
             ' False overwrites any existing file at gPATH instead of appending to it.
-            Dim ostm As New System.IO.StreamWriter(gPATH, False, enc)
+            ostm = New System.IO.StreamWriter(gPATH, False, enc)
 
             ' Finally uses OUTCNT to decide whether the file is kept, so it must be reset before
             ' the first record.
@@ -319,8 +320,14 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             ' The message is prefixed with the method name, and the original exception is kept as
             ' InnerException.
+            ' A failed run keeps neither its file nor its count.
+            OUTCNT = 0
             Throw New Exception("DJON0G00 " & ex.Message, ex)
         Finally
+
+            If Not ostm Is Nothing Then
+                ostm.Close()
+            End If
 
             ' A run that wrote no record leaves no file behind. Otherwise the records written are
             ' added to JISCNT, which accumulates across calls.
