@@ -130,6 +130,8 @@ Partial Public Class FPDCLASSjH30
         SQL1 &= " ORDER BY TCD ASC , HCD ASC "
 
         DJOY0100 = False
+        Dim outFile As StreamWriter = Nothing
+        OUTCNT = 0
 
         Try
             ' Code page 932 is Shift-JIS. Every byte width in the record depends on this encoding.
@@ -137,7 +139,7 @@ Partial Public Class FPDCLASSjH30
                 = System.Text.Encoding.GetEncoding(932)
             ' Passing False overwrites an existing file at gPATH instead of appending to it. The
             ' file is created even if no rows follow.
-            Dim outFile As New StreamWriter(gPATH, False, enc)
+            outFile = New StreamWriter(gPATH, False, enc)
 
             ' OUTCNT is reset before reading so that the empty-file check in Finally reflects only
             ' this call.
@@ -566,6 +568,8 @@ Partial Public Class FPDCLASSjH30
             ' inner exception.
             Throw New Exception("DJOY0100 " & ex.Message, ex)
         Finally
+
+            If outFile IsNot Nothing Then outFile.Dispose()
 
             ' An output with no records is deleted, so callers must not expect a file to exist
             ' after a run that finds nothing. OUTCNT is read here instead of the reader's HasRows,
