@@ -255,12 +255,13 @@ Partial Public Class FPDCLASSjH30
             & " , HCD ASC "
 
         DJOY0400 = False
+        Dim outST As System.IO.StreamWriter = Nothing
         Try
             ' Code page 932 is Shift-JIS, the encoding of the whole output file.
             Dim outEnc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
             ' Append is False, so an existing file at gPATH is overwritten. The file is created at
             ' this point even when the query later returns nothing.
-            Dim outST As New System.IO.StreamWriter(gPATH, False, outEnc)
+            outST = New System.IO.StreamWriter(gPATH, False, outEnc)
 
             '********* １レコード目 *********
 
@@ -1422,8 +1423,8 @@ Partial Public Class FPDCLASSjH30
 
             End If
 
-            ' The writer has to be closed here, before the Finally block. In the zero-record case
-            ' that block deletes gPATH, and the writer still holds the file open until Close.
+            ' The writer is closed here on success; the Finally block also closes it before it
+            ' deletes gPATH in the zero-record case, since the writer holds the file open until Close.
             outST.Close()
 
         Catch ex As Exception
@@ -1436,6 +1437,9 @@ Partial Public Class FPDCLASSjH30
             ' no rows. Otherwise OUTCNT is added to JISCNT, so a run that fails after some records
             ' still keeps those records in the file and still counts them in the total. When
             ' OUTCNT is 0 and no file exists, the Else branch runs and adds zero.
+            If Not (outST Is Nothing) Then
+                outST.Close()
+            End If
             If OUTCNT = 0 And System.IO.File.Exists(gPATH) = True Then System.IO.File.Delete(gPATH) Else JISCNT = JISCNT + OUTCNT
 
             ' DR is still Nothing when the query itself threw before returning a reader.
