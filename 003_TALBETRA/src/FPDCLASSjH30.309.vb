@@ -20,6 +20,7 @@ Partial Public Class FPDCLASSjH30
         Dim dr As OdbcDataReader = Nothing
         Dim SQLtxt As String = ""
         Dim OUTWORK As String = ""
+        Dim swriter As StreamWriter = Nothing
 
         SQLtxt = "select "
         SQLtxt &= " tb1.NENDO as tb1_NENDO"
@@ -156,12 +157,12 @@ Partial Public Class FPDCLASSjH30
             'ＣＳＶファイル出力位置
             Dim enc As Encoding = Encoding.GetEncoding(932) 'Shift JISに変換
 
-            ' False overwrites any existing file at gPATH rather than appending to it.
-            Dim swriter As New StreamWriter(gPATH, False, enc)
-
-            ' Reset after the file is opened and before the query, so the Finally block judges
+            ' Reset before the file is opened and before the query, so the Finally block judges
             ' deletion and the JISCNT total by this call's rows alone.
             OUTCNT = 0
+
+            ' False overwrites any existing file at gPATH rather than appending to it.
+            swriter = New StreamWriter(gPATH, False, enc)
 
             dr = dbj.ExecuteSql2(SQLtxt)
 
@@ -324,7 +325,10 @@ Partial Public Class FPDCLASSjH30
             ' Runs on failure as well. A call that wrote no record removes the file it created, so
             ' an empty year range leaves no file. Once any record is written the file stays, even
             ' if a later row fails, and its count is still added to JISCNT.
-            If OUTCNT = 0 And File.Exists(gPATH) Then
+            If swriter IsNot Nothing Then
+                swriter.Close()
+            End If
+            If OUTCNT = 0 And swriter IsNot Nothing AndAlso File.Exists(gPATH) Then
                 File.Delete(gPATH)
             Else
                 JISCNT += OUTCNT
