@@ -11,6 +11,7 @@ Partial Public Class FPDCLASSjH30
         ' Starts as Nothing so the Finally block can tell whether the query ever produced a
         ' reader.
         Dim dr As System.Data.Odbc.OdbcDataReader = Nothing
+        Dim sw As IO.StreamWriter = Nothing
         Dim strSQL As String = ""
         Dim strLine As String = ""
 
@@ -142,7 +143,6 @@ Partial Public Class FPDCLASSjH30
 
             ' The writer is opened before the query runs. Because append is False, any existing
             ' file at gPATH is emptied even if the query then fails.
-            Dim sw As IO.StreamWriter
             ' Code page 932 is Shift-JIS. Every character written here is ASCII, so each record is
             ' 1024 bytes plus CRLF.
             sw = New System.IO.StreamWriter(gPATH, False, System.Text.Encoding.GetEncoding(932))
@@ -297,8 +297,8 @@ Partial Public Class FPDCLASSjH30
                     OUTCNT = OUTCNT + 1
                 End While
             End If
-            ' Closing flushes the buffered text to disk. It is reached only when the loop finishes
-            ' without an exception.
+            ' Closing flushes the buffered text to disk. After an exception the Finally block
+            ' disposes the writer instead.
             sw.Close()
 
         Catch ex As System.Exception
@@ -310,6 +310,7 @@ Partial Public Class FPDCLASSjH30
             ' This also runs after a failure. If some rows were already written, the partial file
             ' is kept and those rows are still added to JISCNT. A file is deleted only when not a
             ' single row was written.
+            If sw IsNot Nothing Then sw.Dispose()
             If OUTCNT = 0 And System.IO.File.Exists(gPATH) = True Then
                 System.IO.File.Delete(gPATH)
             Else
