@@ -19,6 +19,7 @@ Partial Public Class FPDCLASSjH30
     Public Function DJOY0501H(ByVal g開始年度 As String, ByVal g終了年度 As String, ByVal gPATH As String, ByVal gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ As String, ByVal gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ As String) As Boolean
 
         Dim objDR As OdbcDataReader = Nothing
+        Dim sw As System.IO.StreamWriter = Nothing
         Dim SQL As String = ""
         Dim wLine As String = ""
         ' Stays False only until pass1, and every failure leaves through an exception instead. A
@@ -148,7 +149,7 @@ Partial Public Class FPDCLASSjH30
             ' Opened in overwrite mode before the query runs, so an earlier file at gPATH is
             ' emptied even when this run finds no rows; Finally then deletes it. Code page 932 is
             ' Shift-JIS.
-            Dim sw As New System.IO.StreamWriter(gPATH, False, System.Text.Encoding.GetEncoding(932))
+            sw = New System.IO.StreamWriter(gPATH, False, System.Text.Encoding.GetEncoding(932))
             ' Reset on every call so the delete test and the JISCNT addition in Finally cover only
             ' this file.
             OUTCNT = 0
@@ -404,6 +405,9 @@ Partial Public Class FPDCLASSjH30
             ' Runs after success and after a failure alike. A run with no rows leaves no file, so
             ' callers can test whether it exists. Otherwise JISCNT grows by the number of database
             ' rows, which is half the number of lines written.
+            If Not sw Is Nothing Then
+                sw.Close()
+            End If
             If OUTCNT = 0 And System.IO.File.Exists(gPATH) Then
                 System.IO.File.Delete(gPATH)
             Else
