@@ -99,11 +99,12 @@ Partial Public Class FPDCLASSjH30
         ' Fixes the record order in the file: prefecture, then insurer.
         sql += " ORDER BY TCD ASC , HCD ASC "
         rtn = False
+        Dim sw As System.IO.StreamWriter = Nothing
         Try
             ' Code page 932 is Shift_JIS. Every character written is ASCII, so the character
             ' widths below equal byte widths.
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
-            Dim sw As New System.IO.StreamWriter(gPATH, False, enc)
+            sw = New System.IO.StreamWriter(gPATH, False, enc)
 
             ' Reset on every call. JISCNT is never reset here and accumulates across calls.
             OUTCNT = 0
@@ -231,6 +232,9 @@ Partial Public Class FPDCLASSjH30
         Finally
             ' An empty result deletes the file rather than leaving an empty one. Finally also runs
             ' after an error, so records written before the error are still added to JISCNT.
+            If sw IsNot Nothing Then
+                sw.Close()
+            End If
             If OUTCNT = 0 And System.IO.File.Exists(gPATH) Then
                 System.IO.File.Delete(gPATH)
             Else
