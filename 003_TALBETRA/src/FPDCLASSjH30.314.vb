@@ -9,7 +9,7 @@ Partial Public Class FPDCLASSjH30
         Dim myReader As System.Data.Odbc.OdbcDataReader = Nothing
         Dim strSQL As String = ""
         Dim strOUT As String = ""
-        Dim sw As IO.StreamWriter
+        Dim sw As IO.StreamWriter = Nothing
         strSQL = "select "
 
         strSQL += " tb1.NENDO as tb1_NENDO"
@@ -230,6 +230,9 @@ Partial Public Class FPDCLASSjH30
             ' Runs on success and on failure. With zero records the file is deleted. Otherwise the
             ' count is added to JISCNT, including a partial count when an exception stopped the
             ' loop.
+            If sw IsNot Nothing Then
+                sw.Dispose()
+            End If
             If OUTCNT = 0 And System.IO.File.Exists(gPATH) Then
                 System.IO.File.Delete(gPATH)
             Else
