@@ -120,12 +120,13 @@ Partial Public Class FPDCLASSjH30
                     RS08 = dbj.ExecuteSql2(strSQLa)
 
                     ' DIV(0) is set only when the lookup row has a non-null J1191, and stays
-                    ' Nothing otherwise.
+                    ' Nothing otherwise, so wDIV is then "0".
                     Dim DIV(1) As String
-                    If RS08.HasRows = True AndAlso IsDBNull(RS08("t1_J1191")) <> True Then
+                    If RS08.Read() = True AndAlso IsDBNull(RS08("t1_J1191")) <> True Then
                         DIV(0) = RS08("t1_J1191")
                     End If
-                    Dim wDIV As String = DIV(0)
+                    Dim wDIV As String = If(DIV(0), "0")
+                    RS08.Dispose()
 
 
                     '取得した レコードの内容を設定する
@@ -233,6 +234,7 @@ Partial Public Class FPDCLASSjH30
             ' inner exception.
             Throw New Exception("DJOY060012 " & ex.Message, ex)
         Finally
+            If RS08 IsNot Nothing Then RS08.Dispose()
             If RS05 IsNot Nothing Then RS05.Dispose()
         End Try
 
