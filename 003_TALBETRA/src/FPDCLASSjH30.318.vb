@@ -129,6 +129,9 @@ Partial Public Class FPDCLASSjH30
                     rsSQL2 = rsSQL2 & " WHERE  t1.NENDO='" & d.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & RS1jh("tb1_TCD") & " AND t1.HCD=" & RS1jh("tb1_HCD") '事業年報情報（主）
                     rsSQL2 = rsSQL2 & " AND t1.DIV=00"
 
+                    If RS2jh IsNot Nothing Then
+                        RS2jh.Dispose()
+                    End If
                     RS2jh = dbj.ExecuteSql2(rsSQL2)
 
                     ' Only the first matching row of JISY07002 is used.
@@ -229,6 +232,10 @@ Partial Public Class FPDCLASSjH30
 
             If RS1jh IsNot Nothing Then
                 RS1jh.Dispose()
+            End If
+
+            If RS2jh IsNot Nothing Then
+                RS2jh.Dispose()
             End If
 
         End Try
