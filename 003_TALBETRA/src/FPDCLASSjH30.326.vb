@@ -33,10 +33,11 @@ Partial Public Class FPDCLASSjH30
         ary(0) = ""
 
         DJOY06001Z5 = False
+        Dim FPDWK As System.IO.StreamWriter = Nothing
         Try
             Dim ENC As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
             ' Any existing file is overwritten. Code page 932 is Shift-JIS.
-            Dim FPDWK As New System.IO.StreamWriter(gPATH, False, ENC)
+            FPDWK = New System.IO.StreamWriter(gPATH, False, ENC)
 
             ' JISYFDW and OUTCNT must already be filled, as DJOY060021 does.
             For ix As Integer = 0 To OUTCNT Step 1
@@ -209,6 +210,9 @@ Partial Public Class FPDCLASSjH30
             ' caller gets either True or an exception, never False.
             Throw New Exception("DJOY06001Z5 " & ex.Message, ex)
         Finally
+            If FPDWK IsNot Nothing Then
+                FPDWK.Dispose()
+            End If
 
             ' When no row was read, the file was created empty, so it is removed rather than left
             ' behind.
@@ -218,7 +222,7 @@ Partial Public Class FPDCLASSjH30
 
             Else
 
-                JISCNT = JISCNT + OUTCNT
+                JISCNT = JISCNT + OUTCNT + 1
 
             End If
             If OdbR IsNot Nothing Then
