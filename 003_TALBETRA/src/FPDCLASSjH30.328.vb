@@ -124,7 +124,8 @@ Partial Public Class FPDCLASSjH30
                             temp(0) = dr2("t1_J2191")
                         End If
                     End If
-                    Dim wk_J2191 As String = temp(0)
+                    dr2.Close()
+                    Dim wk_J2191 As String = If(temp(0), "0")
                     OUTCNT = OUTCNT + 1
                     ' ReDim Preserve can only resize the last dimension. That is why the field
                     ' index comes first, fixed at 0..200, and the record index comes second.
@@ -210,6 +211,9 @@ Partial Public Class FPDCLASSjH30
             ' Runs on success and on failure, so the main reader is released either way.
             If dr1 IsNot Nothing Then
                 dr1.Dispose()
+            End If
+            If dr2 IsNot Nothing Then
+                dr2.Dispose()
             End If
         End Try
         ff = True
