@@ -107,16 +107,19 @@ Partial Public Class FPDCLASSjH30
                     zSQL += " WHERE  t1.NENDO='" & W西暦.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & joy06("tb1_TCD") & " AND t1.HCD=" & joy06("tb1_HCD")
                     zSQL += " AND t1.DIV=02"
 
+                    If Not ichi Is Nothing Then
+                        ichi.Dispose()
+                    End If
                     ichi = dbj.ExecuteSql2(zSQL)
 
                     Dim w(1) As String
-                    ' If there is no detail row or J2191 is NULL, w(0) stays Nothing and that
-                    ' value goes to field 106.
-                    If ichi.HasRows = True AndAlso IsDBNull(ichi("t1_J2191")) = False Then
+                    ' If there is no detail row or J2191 is NULL, w(0) stays Nothing and field
+                    ' 106 is written as zero.
+                    If ichi.Read() = True AndAlso IsDBNull(ichi("t1_J2191")) = False Then
                         w(0) = ichi("t1_J2191")
                     End If
                     '差引過不足（当期償還金）
-                    Dim W700 As String = w(0)
+                    Dim W700 As String = If(w(0), "0")
 
                     OUTCNT += 1
                     ' ReDim Preserve can only grow the last dimension, so records run along the
@@ -227,6 +230,9 @@ Partial Public Class FPDCLASSjH30
             ' joy06 is released here whether the loop finished or threw.
             If Not joy06 Is Nothing Then
                 joy06.Dispose()
+            End If
+            If Not ichi Is Nothing Then
+                ichi.Dispose()
             End If
         End Try
         DJOY060032 = True
