@@ -180,7 +180,9 @@ Partial Public Class FPDCLASSjH30
                         End If
                     End If
 
-                    Dim B_J1191 As String = T_D(0)
+                    mftJOY07002A.Close()
+
+                    Dim B_J1191 As String = If(T_D(0), "0")
 
 
                     ' One output record is built for each row of the first query.
@@ -306,10 +308,8 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(122, OUTCNT) = "0" & (Math.Abs(Decimal.Parse(mftJOY07001A("tb1_J104415") * 100000))).ToString("000000000000").ToString
                     JISYFDW(123, OUTCNT) = If(mftJOY07001A("tb1_J104515") >= 0, "0" & (Math.Abs(Decimal.Parse(mftJOY07001A("tb1_J104515")))).ToString("000000000000"), "-" & (Math.Abs(Decimal.Parse(mftJOY07001A("tb1_J104515")))).ToString("000000000000"))
 
-                    ' B_J1191 is Nothing when JISY07002A has no row for this year, prefecture
-                    ' and insurer, or when its J1191 is null. Decimal.Parse cannot take
-                    ' Nothing, so that row ends the whole run with an exception through the
-                    ' Catch below.
+                    ' B_J1191 is "0" when JISY07002A has no row for this year, prefecture
+                    ' and insurer, or when its J1191 is null, so the field is written as zero.
                     JISYFDW(124, OUTCNT) = If(B_J1191 >= 0, "0" & (Math.Abs(Decimal.Parse(B_J1191))).ToString("000000000000"), "-" & (Math.Abs(Decimal.Parse(B_J1191))).ToString("000000000000"))
 
                     JISYFDW(125, OUTCNT) = If(mftJOY07001A("tb1_J1201") >= 0, "0" & (Math.Abs(Decimal.Parse(mftJOY07001A("tb1_J1201")))).ToString("000000000000"), "-" & (Math.Abs(Decimal.Parse(mftJOY07001A("tb1_J1201")))).ToString("000000000000"))
@@ -331,6 +331,9 @@ Partial Public Class FPDCLASSjH30
             If mftJOY07001A IsNot Nothing Then
                 ' コマンドオブジェクトを閉じる
                 mftJOY07001A.Dispose()
+            End If
+            If mftJOY07002A IsNot Nothing Then
+                mftJOY07002A.Dispose()
             End If
         End Try
 
