@@ -142,7 +142,8 @@ Partial Public Class FPDCLASSjH30
                             End If
                         End If
                     End With
-                    Dim j_井戸代_2Active As String = j_1active(0)
+                    dr_jisy02.Dispose() ' データリーダーオブジェ破棄
+                    Dim j_井戸代_2Active As String = If(j_1active(0), "0")
                     'ADD END 2020/04/22 ###
 
                     OUTCNT = OUTCNT + 1 'ADD 2020/04/22 ###
@@ -162,7 +163,7 @@ Partial Public Class FPDCLASSjH30
                     ' Today's date goes into every record, so the same data gives different output
                     ' on different days.
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")
-                    ' The insurer's DIV is looked up by HCD and written as a single digit.
+                    ' The insurer's DIV is looked up by HCD and TCD and written as a single digit.
                     JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr_jisy01("tb1_HCD") & " and TCD=" & dr_jisy01("tb1_TCD"))).ToString("0")
                     ' Column 6 is fixed filler of 84 spaces. Columns this method does not assign
                     ' stay Nothing in the new record.
@@ -242,6 +243,9 @@ Partial Public Class FPDCLASSjH30
             ' Runs on success and on failure, so the main reader is always released.
             If dr_jisy01 IsNot Nothing Then
                 dr_jisy01.Dispose() ' データリーダーオブジェ破棄 
+            End If
+            If dr_jisy02 IsNot Nothing Then
+                dr_jisy02.Dispose() ' データリーダーオブジェ破棄
             End If
         End Try
         DJOY060052 = True
