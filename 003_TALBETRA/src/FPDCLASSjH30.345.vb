@@ -168,11 +168,12 @@ Partial Public Class FPDCLASSjH30
                     ' S_part(0) keeps "0" when the linked query has no row or J1191 is null.
                     Dim S_part(1) As String
                     S_part(0) = "0"
-                    If OdbcDr1.HasRows Then
+                    If OdbcDr1.Read() Then
                         If Not IsDBNull(OdbcDr1("t1_J1191")) Then
                             S_part(0) = OdbcDr1("t1_J1191")
                         End If
                     End If
+                    OdbcDr1.Dispose()
                     Dim S_J1191 As String = S_part(0)
 
                     ' Slot 0 is the two-digit year of NENDO, so 2019 gives "19". Slot 1 is the
@@ -451,6 +452,9 @@ Partial Public Class FPDCLASSjH30
             ' as the inner exception.
             Throw New Exception("DJOY060061 " & ex.Message, ex)
         Finally
+            If OdbcDr1 IsNot Nothing Then
+                OdbcDr1.Dispose()
+            End If
             If OdbcDr IsNot Nothing Then
                 OdbcDr.Dispose()
             End If
