@@ -121,11 +121,12 @@ Partial Public Class FPDCLASSjH30
                     Dim tb2(1) As String
                     ' tb2(0) stays Nothing when the second table has no row for this year and
                     ' society, or holds null there.
-                    If dr2.HasRows = True AndAlso Not IsDBNull(dr2("t1_J2191")) Then
+                    If dr2.Read() AndAlso Not IsDBNull(dr2("t1_J2191")) Then
                         tb2(0) = dr2("t1_J2191")
                     End If
+                    dr2.Close()
 
-                    Dim J2191 As String = tb2(0)
+                    Dim J2191 As String = If(tb2(0), "0")
 
                     OUTCNT += 1
                     ' Cells added by the resize start as Nothing, so slots this method does not
@@ -215,8 +216,9 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             Throw New Exception("DJOY060062 " & ex.Message，ex)
         Finally
-            ' Only the main reader is disposed here.
+            ' Both readers are disposed here.
             If dr IsNot Nothing Then dr.Dispose()
+            If dr2 IsNot Nothing Then dr2.Dispose()
         End Try
         Return rtn
     End Function
