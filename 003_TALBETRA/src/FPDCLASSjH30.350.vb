@@ -141,10 +141,11 @@ Partial Public Class FPDCLASSjH30
                             wJ1191(0) = rs2.Item("t1_J1191")
                         End If
                     End If
+                    rs2.Dispose()
                     '-----------------------------------------
                     'データ通し項目の設定（１データ目）
                     '-----------------------------------------
-                    Dim T合計_J1191 As String = wJ1191(0)
+                    Dim T合計_J1191 As String = If(wJ1191(0), "0")
 
                     ' Only fields 0-6, 47-55 and 77-110 are set for each row. The other slots up
                     ' to 200 stay Nothing.
@@ -222,9 +223,8 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(103, OUTCNT) = If(rs1.Item("tb1_J104109") >= 0, "0" & Math.Abs(Decimal.Parse(rs1.Item("tb1_J104109"))).ToString("000000000000").ToString, "-" & Math.Abs(Decimal.Parse(rs1.Item("tb1_J104109"))).ToString("000000000000").ToString)   '　　　　　　　一般（医療単価）　　　　 決定件数 　        S9(12)   S9(12)                    
                     JISYFDW(104, OUTCNT) = "0" & Math.Abs(Decimal.Parse(rs1.Item("tb1_J104409") * 100000)).ToString("000000000000").ToString    '　　　一般（医療単価）                       単価 　                     　　　　　   S9()
                     JISYFDW(105, OUTCNT) = If(rs1.Item("tb1_J104509") >= 0, "0" & Math.Abs(Decimal.Parse(rs1.Item("tb1_J104509"))).ToString("000000000000").ToString, "-" & Math.Abs(Decimal.Parse(rs1.Item("tb1_J104509"))).ToString("000000000000").ToString)   '　　　一般（医療単価）                          金額 　 　                 　　　　　　S9(12)                 S9()                     
-                    ' This total comes from JISY07012, not from rs1. Decimal.Parse needs a
-                    ' non-null string, so a Nothing total from the lookup above ends the method
-                    ' with an exception.
+                    ' This total comes from JISY07012, not from rs1. A missing or null total
+                    ' from the lookup above is written as zero.
                     JISYFDW(106, OUTCNT) = If(CDbl(T合計_J1191) >= 0, "0" & Math.Abs(Decimal.Parse(T合計_J1191)).ToString("000000000000").ToString, "-" & Math.Abs(Decimal.Parse(T合計_J1191)).ToString("000000000000").ToString)    '　一般（合計）　 '〃                            S9(12)               S9（12）                 
                     JISYFDW(107, OUTCNT) = If(rs1.Item("tb1_J1201") >= 0, "0" & Math.Abs(Decimal.Parse(rs1.Item("tb1_J1201"))).ToString("000000000000").ToString, "-" & Math.Abs(Decimal.Parse(rs1.Item("tb1_J1201"))).ToString("000000000000").ToString)   '　特定（入院）　                                減免実施件数 S9(12)       S9(12)                   
                     JISYFDW(108, OUTCNT) = If(rs1.Item("tb1_J1205") >= 0, "0" & Math.Abs(Decimal.Parse(rs1.Item("tb1_J1205"))).ToString("000000000000").ToString, "-" & Math.Abs(Decimal.Parse(rs1.Item("tb1_J1205"))).ToString("000000000000").ToString)   '　特定（入院時食事療養費）　  　          減免実施件数 S9(12)       S9(12)                   
@@ -248,6 +248,9 @@ Partial Public Class FPDCLASSjH30
         Finally
             If rs1 IsNot Nothing Then
                 rs1.Dispose()
+            End If
+            If rs2 IsNot Nothing Then
+                rs2.Dispose()
             End If
         End Try
 
