@@ -223,6 +223,7 @@ Public Class ClsPrint
         gPdfFile = ""       'PDFファイル
         gPdfFileUrl = ""       'PDFファイル
 
+        Dim fo As FileStream = Nothing
         'SQL実行
         Try
             ' Only the first table of the result is rendered; the query must return its report
@@ -261,7 +262,7 @@ Public Class ClsPrint
             OutFile = "Pdf" & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("d3") & System.DateTime.Now.ToString("yyyyMMddHHmmssfff") & ".pdf"
 
             ' The target folder must already exist; FileStream does not create it.
-            Dim fo As New FileStream(PdfPath & "/" & OutFile, FileMode.Create)
+            fo = New FileStream(PdfPath & "/" & OutFile, FileMode.Create)
 
             'ストリームに書き込む
             fo.Write(bytes, 0, bytes.Length)

@@ -805,6 +805,7 @@ Public Class GFDMENU2
 
         End If
 
+        Dim sw As IO.StreamWriter = Nothing
         Try
             fpd.db.Connect("kokuho", "kokuho", "<DB_PASSWORD>", -1)
             isRecordFetched = True
@@ -1104,7 +1105,6 @@ Public Class GFDMENU2
                 OutputFileName = "/DATA_" & tc & "000_" & Date.Now.ToString("yyyyMMdd") & "_" & Date.Now.ToString("HHmmss")
 
                 Dim enc As Encoding = Encoding.GetEncoding(932)
-                Dim sw As IO.StreamWriter
                 sw = New IO.StreamWriter(workPath & OutputFileName, False, enc)
 
 
@@ -1423,6 +1423,7 @@ Public Class GFDMENU2
             事業月報出力_切断対策 = False
             Exit Function
         Finally
+            If sw IsNot Nothing Then sw.Dispose()
             If isRecordFetched Then
                 fpd.db.Disconnect()
             End If
@@ -1453,6 +1454,7 @@ Public Class GFDMENU2
         事業月報出力 = False
 
 
+        Dim sw As IO.StreamWriter = Nothing
         Try
 
             tc = Val(TCD.Text).ToString("00")
@@ -1638,7 +1640,6 @@ Public Class GFDMENU2
                 OutputFileName = "/DATA_" & tc & "000_" & Date.Now.ToString("yyyyMMdd") & "_" & Date.Now.ToString("HHmmss")
 
                 Dim enc As Encoding = Encoding.GetEncoding(932)
-                Dim sw As IO.StreamWriter
                 sw = New IO.StreamWriter(workPath & OutputFileName, False, enc)
 
 
@@ -1953,6 +1954,7 @@ Public Class GFDMENU2
             事業月報出力 = False
             Exit Function
         Finally
+            If sw IsNot Nothing Then sw.Dispose()
             If isRecordFetched Then
                 fpd.db.Disconnect()
             End If

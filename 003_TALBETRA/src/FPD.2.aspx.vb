@@ -331,6 +331,7 @@ Partial Public Class FPDCLASSjH30
 
         DJOK2238 = False
 
+        Dim writer As StreamWriter = Nothing
         Try
 
 
@@ -338,7 +339,7 @@ Partial Public Class FPDCLASSjH30
             ' space, so the byte count equals the character count.
             Dim enc As Encoding = System.Text.Encoding.GetEncoding(932)
             ' Passing False overwrites any existing file at gPATH rather than appending to it.
-            Dim writer As StreamWriter = New StreamWriter(gPATH, False, enc)
+            writer = New StreamWriter(gPATH, False, enc)
 
 
             Dim i As Integer

@@ -32,12 +32,13 @@ Partial Public Class FPDCLASSjH30
 
         DJOY06011113 = False
 
+        Dim sw As StreamWriter = Nothing
         Try
 
 
             Dim enc As Encoding = Encoding.GetEncoding(932)
             ' Code page 932 is Shift-JIS. False overwrites any existing file at gPATH.
-            Dim sw As StreamWriter = New StreamWriter(gPATH, False, enc)
+            sw = New StreamWriter(gPATH, False, enc)
             ' OUTCNT is the last row index, not a count: 0 gives one row and -1 gives none. The
             ' first index of JISYFDW is the field and the second is the row.
             For ROW As Integer = 0 To OUTCNT

@@ -26,11 +26,12 @@ Partial Public Class FPDCLASSjH30
 
         DJOY060115 = False
 
+        Dim sw As System.IO.StreamWriter = Nothing
         Try
             ' Code page 932 is Shift-JIS. The padding below counts characters, not bytes, so a
             ' record with full-width text is longer in bytes than 924.
             Dim ENC As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
-            Dim sw As New System.IO.StreamWriter(gPATH, False, ENC)
+            sw = New System.IO.StreamWriter(gPATH, False, ENC)
 
             '分離後をセット
             Dim BUNRI1 As String
@@ -126,6 +127,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY060115 " & ex.Message, ex)
 
         Finally
+            If sw IsNot Nothing Then sw.Dispose()
             ' The StreamWriter has already created the file, so an export with no records deletes
             ' it. This block also runs after an exception.
             If OUTCNT = -1 And System.IO.File.Exists(gPATH) = True Then

@@ -98,11 +98,12 @@ Partial Public Class FPDCLASSjH30
 
         ' Whenever this function returns, it returns True; failures surface as exceptions instead.
         DJOY06011Z = False
+        Dim sw As System.IO.StreamWriter = Nothing
         Try
             ' Code page 932 is Shift-JIS, so a multi-byte character takes two bytes in the file.
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
             ' False overwrites any existing file at gPATH.
-            Dim sw As System.IO.StreamWriter = New System.IO.StreamWriter(gPATH, False, enc)
+            sw = New System.IO.StreamWriter(gPATH, False, enc)
             ' Reset before the query so that Finally adds only this call's records.
             OUTCNT = 0
             dbrJ = dbj.ExecuteSql2(sBUF)
@@ -193,6 +194,7 @@ Partial Public Class FPDCLASSjH30
             ' exception.
             Throw New System.Exception("DJOY06011Z " & ex.Message, ex)
         Finally
+            If sw IsNot Nothing Then sw.Dispose()
             ' This runs on failure as well, so records written before an exception still count
             ' toward JISCNT. With zero records the file is removed, so callers must not expect an
             ' empty file.

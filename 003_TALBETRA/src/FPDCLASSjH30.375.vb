@@ -24,11 +24,12 @@ Partial Public Class FPDCLASSjH30
         keys0(0) = "" : keys1(0) = "" : keys2(0) = "" : keys3(0) = "" : keys4(0) = "" : keys5(0) = ""
         ary(0) = ""
         f = False
+        Dim SW1 As StreamWriter = Nothing
         Try
             ' Code page 932 is Shift-JIS.
             Dim enc As Encoding = Encoding.GetEncoding(932)
             ' False overwrites any existing file.
-            Dim SW1 As StreamWriter = New StreamWriter(gPATH, False, enc)
+            SW1 = New StreamWriter(gPATH, False, enc)
 
             ' OUTCNT is the last row index, not a count. At -1 the loop does not run.
             For i = 0 To OUTCNT

@@ -14,10 +14,11 @@ Partial Public Class FPDCLASSjH30
 
         ReDim keys0(0) : ReDim keys1(0) : ReDim keys2(0) : ReDim keys3(0) : ReDim keys4(0) : ReDim keys5(0) : ReDim ary(0)
         keys0(0) = "" : keys1(0) = "" : keys2(0) = "" : keys3(0) = "" : keys4(0) = "" : keys5(0) = "" : ary(0) = ""
+        Dim sw As StreamWriter = Nothing
         Try
 
             Dim enc As Encoding = Encoding.GetEncoding(932)
-            Dim sw = New StreamWriter(gPATH, False, enc)
+            sw = New StreamWriter(gPATH, False, enc)
 
             ' OUTCNT is the last index, not a count. At -1 no record is built and the Finally
             ' block deletes the file.
@@ -98,6 +99,7 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             Throw New Exception("DJOY060123 " + ex.Message, ex)
         Finally
+            If sw IsNot Nothing Then sw.Dispose()
             ' A run with no records removes any earlier file.
             If OUTCNT = -1 And IO.File.Exists(gPATH) Then
                 IO.File.Delete(gPATH)

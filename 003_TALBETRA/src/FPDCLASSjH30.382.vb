@@ -34,13 +34,14 @@ Partial Public Class FPDCLASSjH30
 
         DJOY060215 = False
 
+        Dim st As StreamWriter = Nothing
         Try
 
             Dim enc As System.Text.Encoding
             ' Code page 932 is Shift-JIS.
             enc = System.Text.Encoding.GetEncoding(932)
             ' False overwrites any earlier file.
-            Dim st As New StreamWriter(gPATH, False, enc)
+            st = New StreamWriter(gPATH, False, enc)
             For j As Integer = 0 To OUTCNT
 
                 '旧保険者番号に変換

@@ -28,10 +28,11 @@ Partial Public Class FPDCLASSjH30
 
         DJOY060223 = False
 
+        Dim sw1 As System.IO.StreamWriter = Nothing
         Try
 
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
-            Dim sw1 As New System.IO.StreamWriter(gPATH, False, enc)
+            sw1 = New System.IO.StreamWriter(gPATH, False, enc)
 
             ' OUTCNT is the last index, not a count: OUTCNT + 1 records are written, and -1 means
             ' none, so the loop body never runs.

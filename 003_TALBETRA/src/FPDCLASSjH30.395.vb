@@ -32,11 +32,12 @@ Partial Public Class FPDCLASSjH30
 
         fn_rtn = False
 
+        Dim sw1 As System.IO.StreamWriter = Nothing
         Try
             '出力先は作成済みのものを指定
             Dim enc1 As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
             ' False overwrites any existing file, and code page 932 is Shift-JIS.
-            Dim sw1 As New System.IO.StreamWriter(gPATH, False, enc1)
+            sw1 = New System.IO.StreamWriter(gPATH, False, enc1)
             For i As Integer = 0 To OUTCNT
                 Dim tmp保険者番号 As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i) & " and TCD=" & JISYFDW(1, i))
                 ' A "0" from the lookup means there is no old insurer number, so the number in

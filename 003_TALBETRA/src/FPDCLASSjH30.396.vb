@@ -106,11 +106,11 @@ Partial Public Class FPDCLASSjH30
         strsql = strsql & " ORDER BY TCD ASC , HCD ASC "
 
         rtn = False
+        Dim sw As System.IO.StreamWriter = Nothing
         Try
 
 
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
-            Dim sw As System.IO.StreamWriter
             sw = New System.IO.StreamWriter(gPATH, False, enc)
 
             OUTCNT = 0
@@ -444,6 +444,7 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             Throw New Exception("DJOY060401 " & ex.Message, ex)
         Finally
+            If sw IsNot Nothing Then sw.Dispose()
             If OUTCNT = 0 And System.IO.File.Exists(gPATH) = True Then
                 System.IO.File.Delete(gPATH)
             Else

@@ -79,11 +79,12 @@ Partial Public Class FPDCLASSjH30
 
 
         DJOY060B01 = False
+        Dim sw As System.IO.StreamWriter = Nothing
         Try
             ' Code page 932 is Shift-JIS. All fields are digits, signs or spaces, so each
             ' character is one byte.
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
-            Dim sw As New System.IO.StreamWriter(gPATH, False, enc)
+            sw = New System.IO.StreamWriter(gPATH, False, enc)
 
             ' This is reset on every call, because the Finally block uses it to decide whether to
             ' delete the file.
@@ -163,6 +164,7 @@ Partial Public Class FPDCLASSjH30
             ' as the inner exception.
             Throw New Exception("DJOY060B01 " + ex.Message, ex)
         Finally
+            If sw IsNot Nothing Then sw.Dispose()
             ' A file with no records is removed. Otherwise the written count is added to the
             ' running JISCNT total, which this method never resets.
             If OUTCNT = 0 And System.IO.File.Exists(gPATH) Then

@@ -195,12 +195,12 @@ Partial Public Class FPDCLASSjH30
         ' This False never reaches the caller. Failures are rethrown from the Catch, and a normal
         ' end sets True.
         DJOY07011 = False
+        Dim outf As System.IO.StreamWriter = Nothing
         Try
             ' Code page 932 is Shift-JIS. All widths here are counted in characters, and they
             ' equal byte widths only while everything written is single-byte. That holds for the
             ' digits, signs and blanks, but for the input flags it depends on the data.
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
-            Dim outf As System.IO.StreamWriter
             ' False means an existing file at gPATH is replaced, not appended to. From here on the
             ' file exists, even if no row follows.
             outf = New System.IO.StreamWriter(gPATH, False, enc)

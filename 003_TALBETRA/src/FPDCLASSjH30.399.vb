@@ -202,13 +202,14 @@ Partial Public Class FPDCLASSjH30
         ' Catch rather than by returning.
         DJOY070111 = False
 
+        Dim sw As StreamWriter = Nothing
         Try
             'レコードセットの取得
             'データサイズが大きいため、ForwardOnlyモードをつかう
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
             ' Code page 932 is Shift-JIS. False means overwrite, so any previous content at gPATH
             ' is lost as soon as this line runs, even if no rows follow.
-            Dim sw As New StreamWriter(gPATH, False, enc)
+            sw = New StreamWriter(gPATH, False, enc)
 
             ' Reset before the query so that the Finally check counts only this call's rows.
             OUTCNT = 0
@@ -506,6 +507,7 @@ Partial Public Class FPDCLASSjH30
             ' InnerException. The Finally block runs before the caller sees it.
             Throw New Exception("DJOY070111 " & ex.Message, ex)
         Finally
+            If sw IsNot Nothing Then sw.Dispose()
 
             ' StreamWriter already created or truncated the file before the query ran, so an empty
             ' result would otherwise leave an empty file behind. OUTCNT counts rows written, not

@@ -39,13 +39,14 @@ Partial Public Class FPDCLASSjH30
         ary(0) = ""
 
         DJOY070111F14 = False
+        Dim sw As System.IO.StreamWriter = Nothing
         Try
 
             'ShiftJISで書きだす
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
 
             '上書きモードで開く
-            Dim sw As System.IO.StreamWriter = New System.IO.StreamWriter(gPATH,
+            sw = New System.IO.StreamWriter(gPATH,
                                False, enc)
             ' OUTCNT is the last row index, not a count. With OUTCNT = -1 the loop body never runs
             ' and an empty file is left for the Finally block to delete.
@@ -323,6 +324,7 @@ Partial Public Class FPDCLASSjH30
             ' the inner exception.
             Throw New Exception("DJOY070111F14 " & ex.Message, ex)
         Finally
+            If sw IsNot Nothing Then sw.Dispose()
             ' This runs after an exception as well. When there were no rows, the zero-byte file
             ' created above is removed, so a later step finds no file instead of an empty one.
             If OUTCNT = -1 And File.Exists(gPATH) = True Then '-- データゼロ件で次処理に行った場合

@@ -200,6 +200,7 @@ Partial Public Class FPDCLASSjH30
         ' A normal return always ends at True below, because every failure leaves through the
         ' rethrow.
         DJOY070112 = False
+        Dim Fileout As System.IO.StreamWriter = Nothing
         Try
             ' Code page 932 is Shift-JIS. The widths here count characters; digits, signs and
             ' spaces are one byte each in this encoding, so those fields are the same width in
@@ -209,7 +210,7 @@ Partial Public Class FPDCLASSjH30
             ' Opened with append set to False, so an existing file at gPATH is overwritten. The
             ' file is created before the query runs, which is why the Finally block may have to
             ' delete it.
-            Dim Fileout As New System.IO.StreamWriter(gPATH, False, w_svjis)
+            Fileout = New System.IO.StreamWriter(gPATH, False, w_svjis)
 
             ' Reset on every call. The Finally block reads it to decide whether the file is kept.
             OUTCNT = 0

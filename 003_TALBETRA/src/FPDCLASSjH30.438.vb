@@ -44,6 +44,7 @@ Partial Public Class FPDCLASSjH30
         ary(0) = ""
         '戻り値
         DJOY07011F14 = False
+        Dim sw As IO.StreamWriter = Nothing
         Try
             ' Code page 932 is Shift-JIS. A full-width character takes two bytes there, so the
             ' character lengths used below are not byte widths. For example, a 924-character body
@@ -52,7 +53,7 @@ Partial Public Class FPDCLASSjH30
             ' With append set to False, any existing file at gPATH is overwritten. The file is
             ' opened before any row is built, so it exists, possibly empty, even if a later step
             ' fails.
-            Dim sw As New IO.StreamWriter(gPATH, False, enc)
+            sw = New IO.StreamWriter(gPATH, False, enc)
 
             ' The bound is inclusive, so OUTCNT + 1 rows are processed.
             For i As Integer = 0 To OUTCNT
@@ -846,6 +847,7 @@ Partial Public Class FPDCLASSjH30
             ' its message.
             Throw New Exception("DJOY07011F14 " & ex.Message, ex)
         Finally
+            If sw IsNot Nothing Then sw.Dispose()
             ' Finally also runs when an exception was thrown, so JISCNT is increased even after a
             ' failed write. With no rows, the empty file created above is removed and JISCNT is
             ' left unchanged.

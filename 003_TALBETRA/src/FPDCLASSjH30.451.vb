@@ -11,7 +11,7 @@ Partial Public Class FPDCLASSjH30
     ''' file when OUTCNT is -1. It returns True or throws, so callers never see False.
     ''' </summary>
     Public Function DJOY07011FZ13(ByVal g開始年度 As String, ByVal g終了年度 As String, ByVal gPATH As String, ByVal gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ As String, ByVal gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ As String) As Boolean
-        Dim stw As StreamWriter
+        Dim stw As StreamWriter = Nothing
         Dim dr As OdbcDataReader = Nothing
 
         Dim sfm As String = ""

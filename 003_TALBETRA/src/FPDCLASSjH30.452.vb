@@ -187,6 +187,7 @@ Partial Public Class FPDCLASSjH30
         SQLSTR += " ORDER BY TCD ASC , HCD ASC "
         DJOY07013 = False
 
+        Dim fs1 As System.IO.StreamWriter = Nothing
         Try
             ' Code page 932 is Shift-JIS. Apart from the flag values, everything written is ASCII
             ' digits, signs and spaces, so those parts take one byte per character.
@@ -194,7 +195,7 @@ Partial Public Class FPDCLASSjH30
             ' Opening with append False truncates any existing file at gPATH. The file is created
             ' before the query runs, and the Finally block removes it again when no record was
             ' written.
-            Dim fs1 As New System.IO.StreamWriter(gPATH, False, enc)
+            fs1 = New System.IO.StreamWriter(gPATH, False, enc)
             ' OUTCNT counts database rows, each written as four lines. It is reset on every call
             ' because the Finally block uses it to decide whether to delete the file.
             OUTCNT = 0

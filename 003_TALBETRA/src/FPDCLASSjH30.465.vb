@@ -22,11 +22,11 @@ Partial Public Class FPDCLASSjH30
 
         OSV99010 = False
 
+        Dim sw As System.IO.StreamWriter = Nothing
         Try
             If 1 = 1 Then
                 'ファイル作成
                 Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
-                Dim sw As System.IO.StreamWriter
                 ' Code page 932 is Shift-JIS. False overwrites any existing file instead of
                 ' appending.
                 sw = New System.IO.StreamWriter(gPATH, False, enc)

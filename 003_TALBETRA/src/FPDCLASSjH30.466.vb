@@ -197,11 +197,12 @@ Partial Public Class FPDCLASSjH30
         ' of years within one insurer is not set by this query.
         SQL += " ORDER BY TCD ASC , HCD ASC "
         DJOY07015 = False
+        Dim SW As System.IO.StreamWriter = Nothing
         Try
             '2015/01/19 character set utf8→sjis
             Dim FN As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
             ' Passing False overwrites any existing file at gPATH instead of appending to it.
-            Dim SW As System.IO.StreamWriter = New System.IO.StreamWriter(gPATH, False, FN)
+            SW = New System.IO.StreamWriter(gPATH, False, FN)
             ' OUTCNT is a class-level counter. It is reset here so that only this run's rows are
             ' added to JISCNT.
             OUTCNT = 0

@@ -43,11 +43,12 @@ Partial Public Class FPDCLASSjH30
         keys5(0) = ""
         ary(0) = ""
 
+        Dim sw As System.IO.StreamWriter = Nothing
         Try
             ' Code page 932 is Shift-JIS. The False argument overwrites any existing file at gPATH
             ' instead of appending.
             Dim Encode As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
-            Dim sw As New System.IO.StreamWriter(gPATH, False, Encode)
+            sw = New System.IO.StreamWriter(gPATH, False, Encode)
             Dim buf As String
 
             For ct As Integer = 0 To OUTCNT
@@ -339,9 +340,10 @@ Partial Public Class FPDCLASSjH30
             ' inner exception.
             Throw New Exception("DJOY07015F14 " & ex.Message, ex)
         Finally
+            If sw IsNot Nothing Then sw.Dispose()
             ' This runs even when an exception is propagating. With no records (OUTCNT = -1) the
-            ' StreamWriter has still created an empty file, so it is removed. Otherwise OUTCNT,
-            ' the last index, is added: three records (OUTCNT = 2) add 2.
+            ' StreamWriter has still created an empty file, so it is removed. Otherwise OUTCNT
+            ' + 1, the row count, is added: three records (OUTCNT = 2) add 3.
             If OUTCNT = -1 And System.IO.File.Exists(gPATH) = True Then
                 System.IO.File.Delete(gPATH)
             Else

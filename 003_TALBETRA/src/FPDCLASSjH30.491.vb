@@ -35,12 +35,13 @@ Partial Public Class FPDCLASSjH30
         DJOY07016F14 = False
 
         ' Opening with append set to False replaces any existing file at gPATH.
+        Dim sw As System.IO.StreamWriter = Nothing
         Try
             '文字コード設定
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
 
             '書込み用ファイルの設定
-            Dim sw As New System.IO.StreamWriter(gPATH, False, enc)
+            sw = New System.IO.StreamWriter(gPATH, False, enc)
 
             ' The upper bound is inclusive; OUTCNT = -1 skips the loop.
             For ix As Integer = 0 To OUTCNT
@@ -151,10 +152,11 @@ Partial Public Class FPDCLASSjH30
             ' message.
             Throw New Exception("DJOY07016F14 " & ex.Message, ex)
         Finally
+            If sw IsNot Nothing Then sw.Dispose()
             ' With OUTCNT = -1 no line is written, and the file the StreamWriter created is
-            ' deleted so no empty file is left. Otherwise OUTCNT, the last index, is added, which
-            ' is one less than the record count: 5 records give OUTCNT 4 and add 4. This also runs
-            ' after an exception. If OUTCNT is -1 but the file is absent, the Else branch adds -1.
+            ' deleted so no empty file is left. Otherwise OUTCNT + 1, the record count, is added:
+            ' 5 records give OUTCNT 4 and add 5. This also runs after an exception. If OUTCNT is -1
+            ' but the file is absent, the Else branch adds 0.
             If OUTCNT = -1 And System.IO.File.Exists(gPATH) Then
                 System.IO.File.Delete(gPATH)
             Else

@@ -193,13 +193,14 @@ Partial Public Class FPDCLASSjH30
         ' A caller never receives False, because every failure is rethrown from the Catch. The
         ' function either returns True or throws.
         DJOY07021 = False
+        Dim FP As System.IO.StreamWriter = Nothing
         Try
             '①ファイルOpen　ファイルOpen
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
             ' The file is created or truncated before the query runs, so an existing file at
             ' gPATH is overwritten even when nothing matches. The Finally block then deletes
             ' it.
-            Dim FP As New System.IO.StreamWriter(gPATH, False, enc)
+            FP = New System.IO.StreamWriter(gPATH, False, enc)
             ' OUTCNT is reset here because the Finally block bases both the deletion and the
             ' JISCNT total on it.
             OUTCNT = 0

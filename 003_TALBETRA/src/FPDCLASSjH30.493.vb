@@ -197,6 +197,7 @@ Partial Public Class FPDCLASSjH30
         SQL = SQL & " ORDER BY TCD ASC , HCD ASC "
 
         '保険者ループ
+        Dim JWR As System.IO.StreamWriter = Nothing
         Try
 
             ' Code page 932 is Shift-JIS. Every character written is a digit, a space, "-" or the
@@ -206,7 +207,7 @@ Partial Public Class FPDCLASSjH30
             ' The second argument, False, overwrites any existing file at gPATH. The file is
             ' created before the query runs, which is why the cleanup in Finally must remove it
             ' when nothing is written.
-            Dim JWR As New System.IO.StreamWriter(gPATH, False, JWT)
+            JWR = New System.IO.StreamWriter(gPATH, False, JWT)
 
             ' Counts insurers written by this call only; JISCNT keeps the running total across
             ' calls.

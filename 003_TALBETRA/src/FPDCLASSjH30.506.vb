@@ -37,13 +37,14 @@ Partial Public Class FPDCLASSjH30
         DJOY070211F13 = False
 
 
+        Dim sw As System.IO.StreamWriter = Nothing
         Try
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
             ' Code page 932 is Shift-JIS, and False overwrites any file already at gPATH. The
             ' padding below counts characters, not bytes, so each full-width character in a
             ' section takes two bytes and makes the line wider in the file than its character
             ' count.
-            Dim sw As New System.IO.StreamWriter(gPATH, False, enc)
+            sw = New System.IO.StreamWriter(gPATH, False, enc)
 
             ' OUTCNT is the last row index, not a count, so rows 0 to OUTCNT are written. JISYFDW
             ' is indexed as (column, row) and needs at least 141 columns.

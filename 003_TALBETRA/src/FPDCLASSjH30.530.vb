@@ -35,11 +35,12 @@ Partial Public Class FPDCLASSjH30
 
         DJOY07021FZ13 = False
 
+        Dim r出力データ As StreamWriter = Nothing
         Try
             ' Code page 932 is Shift-JIS. With append set to False, an existing file at gPATH is
             ' overwritten.
             coding = System.Text.Encoding.GetEncoding(932)
-            Dim r出力データ As New StreamWriter(gPATH, False, coding)
+            r出力データ = New StreamWriter(gPATH, False, coding)
 
             ' The bound is inclusive because OUTCNT is an index. When OUTCNT is -1 the body never
             ' runs.

@@ -192,11 +192,11 @@ Partial Public Class FPDCLASSjH30
         ' The function either returns True at the end or throws, so callers never receive this
         ' False.
         DJOY07022 = False
+        Dim objStreamWriter As System.IO.StreamWriter = Nothing
         Try
             ' Every character written is a digit, "-", a space or CR/LF, so character counts equal
             ' byte counts in the file.
             Dim objEncoding As System.Text.Encoding = System.Text.Encoding.GetEncoding(932) '932	ANSI/OEM - 日本語 (シフト JIS)
-            Dim objStreamWriter As System.IO.StreamWriter
             ' Passing False overwrites any existing file. The file is created before the query
             ' runs, so it exists even when no row matches, and Finally deletes it in that case.
             objStreamWriter = New System.IO.StreamWriter(gPATH, False, objEncoding)
@@ -456,6 +456,7 @@ Partial Public Class FPDCLASSjH30
             ' the inner exception. Finally runs before this exception propagates.
             Throw New System.Exception("DJOY07022 " & ex.Message, ex)
         Finally
+            If objStreamWriter IsNot Nothing Then objStreamWriter.Dispose()
             ' This also runs after an exception, so rows written before the failure are still
             ' added to JISCNT. A call that wrote nothing leaves no file behind.
             If OUTCNT = 0 And System.IO.File.Exists(gPATH) = True Then

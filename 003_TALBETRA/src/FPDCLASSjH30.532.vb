@@ -195,12 +195,13 @@ Partial Public Class FPDCLASSjH30
         ' Failures reach the caller as exceptions from the Catch below; a normal return always
         ' sets True at the end.
         DJOY070221 = False
+        Dim objPrintWriter As IO.StreamWriter = Nothing
         Try
             ' Code page 932 is Shift-JIS. Every field written is ASCII digits, signs or spaces, so
             ' character counts equal byte counts and the fixed widths hold in the file.
             Dim objEncoding As System.Text.Encoding = System.Text.Encoding.GetEncoding(932) 'Shift-JIS
             '出力ファイルオープン
-            Dim objPrintWriter As New IO.StreamWriter(gPATH, False, objEncoding)
+            objPrintWriter = New IO.StreamWriter(gPATH, False, objEncoding)
             ' OUTCNT counts records written by this call only; the Finally block uses it to decide
             ' whether to delete the file.
             OUTCNT = 0
@@ -443,6 +444,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY070221" & " " & objException.Message, objException)
 
         Finally
+            If objPrintWriter IsNot Nothing Then objPrintWriter.Dispose()
 
             ' A call that wrote no record removes its output file, so an empty selection leaves no
             ' file behind. Otherwise the record count is added to JISCNT, which this function

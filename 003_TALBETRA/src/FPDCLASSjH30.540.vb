@@ -30,12 +30,13 @@ Partial Public Class FPDCLASSjH30
 
         DJOY070221F09 = False
 
+        Dim swB As System.IO.StreamWriter = Nothing
         Try
             Dim enc As Encoding
             enc = Encoding.GetEncoding(932)  '932はcp932の番号
 
             ' False overwrites any existing file at gPATH.
-            Dim swB As New System.IO.StreamWriter(gPATH, False, enc)
+            swB = New System.IO.StreamWriter(gPATH, False, enc)
 
 
             For cnt = 0 To OUTCNT

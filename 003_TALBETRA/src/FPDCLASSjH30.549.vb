@@ -32,6 +32,7 @@ Partial Public Class FPDCLASSjH30
 
         DJOY07022F09 = False
 
+        Dim swResult As System.IO.StreamWriter = Nothing
         Try
 
             'CSVファイルに書き込むファイルをオープンする
@@ -40,7 +41,7 @@ Partial Public Class FPDCLASSjH30
 
             ' Code page 932 is Shift-JIS. Passing False truncates an existing file instead of
             ' appending to it.
-            Dim swResult As New System.IO.StreamWriter(gPATH, False, Sjisenc)
+            swResult = New System.IO.StreamWriter(gPATH, False, Sjisenc)
 
             For i = 0 To OUTCNT
                 Dim 旧保険者番号 As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i) & " and TCD=" & JISYFDW(1, i))

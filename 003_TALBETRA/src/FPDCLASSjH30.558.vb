@@ -46,12 +46,13 @@ Partial Public Class FPDCLASSjH30
 
         DJOY07023F09 = False
 
+        Dim sw As System.IO.StreamWriter = Nothing
         Try
 
             'Shift-JISで書き込む
             Dim myEnc As Encoding = Encoding.GetEncoding(932)
             '書き込むファイルが既に存在している場合は、上書きする
-            Dim sw As New System.IO.StreamWriter(gPATH, False, myEnc)
+            sw = New System.IO.StreamWriter(gPATH, False, myEnc)
 
             For i As Integer = 0 To OUTCNT
 
@@ -176,6 +177,7 @@ Partial Public Class FPDCLASSjH30
             '例外が発生したときの処理
             Throw New Exception("DJOY07023F09 " & exp.Message, exp)
         Finally
+            If sw IsNot Nothing Then sw.Dispose()
 
             ' This runs even after an exception, so an empty result still removes the file that
             ' was created.

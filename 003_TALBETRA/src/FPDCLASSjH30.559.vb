@@ -184,13 +184,14 @@ Partial Public Class FPDCLASSjH30
         ' written to the file, so the written insurer numbers need not be ascending.
         SQLtxt = SQLtxt & " ORDER BY TCD ASC , HCD ASC "
 
+        Dim objFile As IO.StreamWriter = Nothing
         Try
             ' Code page 932 is Shift-JIS. Every character written is an ASCII digit, sign or
             ' space, so each 1024-character record is also 1024 bytes, followed by CR LF.
             Dim cEnc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
             ' The file is opened before the query runs, and an existing file is overwritten. It
             ' therefore exists even when no row qualifies, and Finally decides whether to keep it.
-            Dim objFile As New IO.StreamWriter(gPATH, False, cEnc) '書き込むファイルが既に存在している場合は、上書きする
+            objFile = New IO.StreamWriter(gPATH, False, cEnc) '書き込むファイルが既に存在している場合は、上書きする
 
             ' Counts the rows of this call only. Finally reads it to choose between deleting the
             ' file and adding to JISCNT.

@@ -41,6 +41,7 @@ Partial Public Class FPDCLASSjH30
 
         DJOY07024F09 = False
 
+        Dim writer As System.IO.StreamWriter = Nothing
         Try
 
 
@@ -48,7 +49,7 @@ Partial Public Class FPDCLASSjH30
             Dim sjisEnc As Encoding = Encoding.GetEncoding(932)
             ' False overwrites any existing file at gPATH instead of appending. Code page 932 is
             ' Shift-JIS, where a full-width character takes two bytes.
-            Dim writer As System.IO.StreamWriter = New System.IO.StreamWriter(gPATH, False, sjisEnc)
+            writer = New System.IO.StreamWriter(gPATH, False, sjisEnc)
 
             'データ行の書き込み
             For i = 0 To OUTCNT

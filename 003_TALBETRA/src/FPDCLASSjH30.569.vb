@@ -216,11 +216,12 @@ Partial Public Class FPDCLASSjH30
         DJOY07025 = False
         ' On completion the caller gets True. Any exception inside is rethrown with the method
         ' name in front of its message, with the original kept as the inner exception.
+        Dim writer As System.IO.StreamWriter = Nothing
         Try
             ' JIS-SJIS変換テーブル
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
             ' ファイルオープン (BOMなし)
-            Dim writer As System.IO.StreamWriter = New System.IO.StreamWriter(gPATH, False, enc)
+            writer = New System.IO.StreamWriter(gPATH, False, enc)
             ' Reset before the query runs so that Finally judges this call alone. If anything
             ' throws before the first Write, the count stays 0 and the file is removed.
             OUTCNT = 0

@@ -30,12 +30,13 @@ Partial Public Class FPDCLASSjH30
         ary(0) = ""
 
         jdata = ""
+        Dim sw As System.IO.StreamWriter = Nothing
         Try
 
             ' Code page 932 is Shift-JIS, the encoding the fixed-width file is written in.
             Dim VENC As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
             ' False overwrites any existing file at gPATH.
-            Dim sw As New System.IO.StreamWriter(gPATH, False, VENC)
+            sw = New System.IO.StreamWriter(gPATH, False, VENC)
 
             Dim i As Integer
             Dim wkHky As String
@@ -177,8 +178,9 @@ Partial Public Class FPDCLASSjH30
             ' the inner exception.
             Throw New Exception("DJOY07025F09 " & ex.Message, ex)
         Finally
+            If sw IsNot Nothing Then sw.Dispose()
             ' This runs even when an exception is being rethrown. With no records, the file the
-            ' writer created is removed; otherwise OUTCNT is added to the running total.
+            ' writer created is removed; otherwise OUTCNT + 1 is added to the running total.
             If OUTCNT = -1 And System.IO.File.Exists(gPATH) Then
                 System.IO.File.Delete(gPATH)
             Else

@@ -23,13 +23,14 @@ Partial Public Class FPDCLASSjH30
 
         DJOY07026F09 = False
 
+        Dim listWriter As StreamWriter = Nothing
         Try
 
             Dim enc As Encoding
             ' Code page 932 is Shift-JIS. Passing False to StreamWriter overwrites any existing
             ' file at gPATH.
             enc = Encoding.GetEncoding(932)
-            Dim listWriter As New StreamWriter(gPATH, False, enc)
+            listWriter = New StreamWriter(gPATH, False, enc)
 
             For i As Integer = 0 To OUTCNT
                 Dim w_OldHcd As String = Refer("保険者マスタ", "OLDHCD", "HCD=" & JISYFDW(2, i) & " and TCD=" & JISYFDW(1, i))
@@ -189,6 +190,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY07026F09 " & ex.Message, ex)
 
         Finally
+            If listWriter IsNot Nothing Then listWriter.Dispose()
 
             ' When OUTCNT is -1, the StreamWriter constructor has still created an empty file, so
             ' that file is removed. This block runs whether or not the export threw.

@@ -180,6 +180,7 @@ Partial Public Class FPDCLASSjH30
         SQL = SQL & " ORDER BY TCD ASC , HCD ASC "
 
         DJOY070311 = False
+        Dim writer As System.IO.StreamWriter = Nothing
         Try
 
             Dim enc As System.Text.Encoding
@@ -187,7 +188,7 @@ Partial Public Class FPDCLASSjH30
 
             ' Passing False truncates any existing file at gPATH. The file exists from this point
             ' on, even if the query then fails.
-            Dim writer = New System.IO.StreamWriter(gPATH, False, enc)
+            writer = New System.IO.StreamWriter(gPATH, False, enc)
 
             ' The counter is reset before the query so that the Finally block judges only this
             ' call. If ExecuteSql2 throws, the count is still 0 and the empty file is removed.

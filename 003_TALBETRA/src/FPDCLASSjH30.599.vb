@@ -29,11 +29,12 @@ Partial Public Class FPDCLASSjH30
 
         DJOY070311F09 = False
 
+        Dim sw As System.IO.StreamWriter = Nothing
         Try
 
             ' Code page 932 is Shift-JIS. The writer overwrites any existing file at gPATH.
             Dim enc = System.Text.Encoding.GetEncoding(932)
-            Dim sw As New System.IO.StreamWriter(gPATH, False, enc)
+            sw = New System.IO.StreamWriter(gPATH, False, enc)
 
             ' OUTCNT is the index of the last record, not a count, so the loop is inclusive and -1
             ' means no records. JISYFDW is indexed as (field, record).
@@ -156,6 +157,7 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             Throw New Exception("DJOY070311F09 " & ex.Message, ex)
         Finally
+            If sw IsNot Nothing Then sw.Dispose()
 
             ' With no records, the empty file just created is removed. Otherwise JISCNT
             ' accumulates across calls. This runs in Finally, so it also happens when the export

@@ -38,6 +38,7 @@ Partial Public Class FPDCLASSjH30
 
         DJOY07031F09 = False        'データセットフラグ
 
+        Dim ObjWriter As System.IO.StreamWriter = Nothing
         Try
 
 
@@ -45,7 +46,7 @@ Partial Public Class FPDCLASSjH30
             Const SHIFT_JIS = 932
             Dim SJIS As System.Text.Encoding = System.Text.Encoding.GetEncoding(SHIFT_JIS) 'SHIFT_JIS
             '書き込むファイルが既に存在している場合は、上書き
-            Dim ObjWriter As New System.IO.StreamWriter(gPATH, False, SJIS)
+            ObjWriter = New System.IO.StreamWriter(gPATH, False, SJIS)
 
 
 
@@ -269,6 +270,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY07031F09 " & ex.Message, ex)
 
         Finally
+            If ObjWriter IsNot Nothing Then ObjWriter.Dispose()
 
             ' With no records the empty file just created is removed.
             If OUTCNT = -1 And File.Exists(gPATH) Then

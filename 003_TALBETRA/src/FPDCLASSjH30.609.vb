@@ -203,11 +203,12 @@ Partial Public Class FPDCLASSjH30
 
         DJOY07032Ret = False
 
+        Dim objstreamWriter As System.IO.StreamWriter = Nothing
         Try
 
             ' The file is opened before the query and overwritten, not appended. Any earlier file
             ' at gPATH is therefore lost even when no row is found. Code page 932 is Shift_JIS.
-            Dim objstreamWriter As New System.IO.StreamWriter(gPATH, False, System.Text.Encoding.GetEncoding(932))
+            objstreamWriter = New System.IO.StreamWriter(gPATH, False, System.Text.Encoding.GetEncoding(932))
 
             ' Reset before any row is read, because the Finally block uses this count to decide
             ' whether to delete the file.
@@ -571,6 +572,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY07032 " & ex.Message, ex)
 
         Finally
+            If objstreamWriter IsNot Nothing Then objstreamWriter.Dispose()
 
             ' Runs after success and after an exception alike. When no record was written, the
             ' empty file is deleted. Otherwise the file is kept, and after an exception it holds

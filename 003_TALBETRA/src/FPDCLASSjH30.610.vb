@@ -213,13 +213,14 @@ Partial Public Class FPDCLASSjH30
 
         DJOY070321 = False
 
+        Dim sw As StreamWriter = Nothing
         Try
 
             ' Code page 932 is Shift-JIS. Every character written is ASCII, so each 1024-character
             ' record is also 1024 bytes in the file.
             Dim enc As Encoding = Encoding.GetEncoding(932)
             ' Append is False, so an existing file at gPATH is overwritten.
-            Dim sw As New StreamWriter(gPATH, False, enc)
+            sw = New StreamWriter(gPATH, False, enc)
 
             ' OUTCNT counts source rows written by this call. The Finally block reads it to decide
             ' between deleting the file and adding to JISCNT.
@@ -994,6 +995,7 @@ Partial Public Class FPDCLASSjH30
             ' message.
             Throw New Exception("DJOY070321 " + ex.Message, ex)
         Finally
+            If sw IsNot Nothing Then sw.Dispose()
 
             ' When no row was written, the file is removed, so no empty file is left at gPATH.
             ' Otherwise the rows from this call are added to the running total in JISCNT. This

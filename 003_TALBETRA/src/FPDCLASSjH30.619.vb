@@ -42,11 +42,12 @@ Partial Public Class FPDCLASSjH30
         ' The method never returns False. A failure is thrown to the caller instead.
         DJOY070321F09 = False
 
+        Dim objWriter_1 As System.IO.StreamWriter = Nothing
         Try
             ' Code page 932 is Shift-JIS.
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
             ' False overwrites any existing file. The file is created even when there are no rows.
-            Dim objWriter_1 As New System.IO.StreamWriter(gPATH, False, enc)
+            objWriter_1 = New System.IO.StreamWriter(gPATH, False, enc)
 
             ' OUTCNT is the last row index, not a count. A value of -1 means there are no rows and
             ' skips every loop.
@@ -166,6 +167,7 @@ Partial Public Class FPDCLASSjH30
             ' inner exception.
             Throw New Exception("DJOY070321F09 " & ex.Message, ex)
         Finally
+            If objWriter_1 IsNot Nothing Then objWriter_1.Dispose()
 
             ' This runs in Finally, so it also runs when an exception is thrown. With no rows, the
             ' empty file just created is deleted.

@@ -33,6 +33,7 @@ Partial Public Class FPDCLASSjH30
 
         DJOY07032F09 = False
 
+        Dim sw As System.IO.StreamWriter = Nothing
         Try
 
 
@@ -41,7 +42,7 @@ Partial Public Class FPDCLASSjH30
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
             ' False overwrites any existing file. The file is created here even when there are no
             ' rows; the Finally block removes it again.
-            Dim sw As New System.IO.StreamWriter(gPATH, False, enc)
+            sw = New System.IO.StreamWriter(gPATH, False, enc)
 
 
             'データ行編集・出力
@@ -182,6 +183,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY07032F09 " & ex.Message, ex)
 
         Finally
+            If sw IsNot Nothing Then sw.Dispose()
             ' OUTCNT = -1 means no rows. The empty file created above is then deleted. This
             ' Finally block also runs when an exception was thrown.
             If OUTCNT = -1 And IO.File.Exists(gPATH) Then

@@ -182,13 +182,14 @@ Partial Public Class FPDCLASSjH30
 
         ' Any failure is rethrown below, so callers see either True or an exception, never False.
         DJOY07033 = False
+        Dim sw As System.IO.StreamWriter = Nothing
         Try
 
             ' Code page 932 is Shift_JIS. Every character written is ASCII (digits, '-', spaces),
             ' so each record is 1024 bytes as well as 1024 characters.
             Dim e As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
             '出力用にファイルを開く
-            Dim sw As New System.IO.StreamWriter(gPATH, False, e)
+            sw = New System.IO.StreamWriter(gPATH, False, e)
             ' OUTCNT is reset here and decides in Finally whether the file is deleted. It counts
             ' insurer-year rows, and each row produces three lines, so the file holds 3 × OUTCNT
             ' lines. The writer above overwrites any existing file at gPATH.
@@ -440,6 +441,7 @@ Partial Public Class FPDCLASSjH30
             ' InnerException.
             Throw New Exception("DJOY07033 " + ex.Message, ex)
         Finally
+            If sw IsNot Nothing Then sw.Dispose()
             ' This runs after success and failure alike. When no rows were counted, the file
             ' opened above is deleted. Otherwise the count is added to JISCNT, and that includes
             ' rows written before an exception.

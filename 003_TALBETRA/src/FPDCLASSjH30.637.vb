@@ -42,11 +42,12 @@ Partial Public Class FPDCLASSjH30
 
         DJOY07033F09 = False
 
+        Dim SW As StreamWriter = Nothing
         Try
 
             ' Code page 932 is Shift-JIS. Append is False, so an existing file at gPATH is
             ' overwritten.
-            Dim SW As StreamWriter = New System.IO.StreamWriter(gPATH, False, Encoding.GetEncoding(932))
+            SW = New System.IO.StreamWriter(gPATH, False, Encoding.GetEncoding(932))
 
             For i As Integer = 0 To OUTCNT
 

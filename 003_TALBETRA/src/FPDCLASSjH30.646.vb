@@ -37,11 +37,12 @@ Partial Public Class FPDCLASSjH30
         keys5(0) = ""
         ary(0) = ""
 
+        Dim FS As System.IO.StreamWriter = Nothing
         Try
 
             ' Code page 932 is Shift-JIS, and False overwrites any existing file. The file is
             ' created even when there are no records; the Finally block deletes it then.
-            Dim FS As New System.IO.StreamWriter(gPATH, False, System.Text.Encoding.GetEncoding(932))
+            FS = New System.IO.StreamWriter(gPATH, False, System.Text.Encoding.GetEncoding(932))
             ' OUTCNT is the last record index, not a count: -1 skips the loop and 0 means one
             ' record. JISYFDW is indexed as (field, record).
             For k As Integer = 0 To OUTCNT

@@ -170,6 +170,7 @@ Partial Public Class FPDCLASSjH30
         strSQL = strSQL & " ORDER BY TCD ASC , HCD ASC "
         Dim Flag As Boolean = False
 
+        Dim strstream As System.IO.StreamWriter = Nothing
         Try
 
             ' Code page 932 is Shift-JIS. Only digits, spaces, "-" and CR LF are written, so each
@@ -177,7 +178,7 @@ Partial Public Class FPDCLASSjH30
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
             ' Any existing file at gPATH is overwritten, not appended to. The file is created
             ' before the query runs, so it exists even when no row comes back.
-            Dim strstream As New System.IO.StreamWriter(gPATH, False, enc)
+            strstream = New System.IO.StreamWriter(gPATH, False, enc)
 
             ' Reset before the query so that the check in Finally sees only this run's rows.
             OUTCNT = 0

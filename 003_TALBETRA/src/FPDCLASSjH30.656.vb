@@ -28,6 +28,7 @@ Partial Public Class FPDCLASSjH30
 
         DJOY07035F09 = False
 
+        Dim oSWFILE As StreamWriter = Nothing
         Try
 
             'CSVファイルオープン
@@ -35,7 +36,7 @@ Partial Public Class FPDCLASSjH30
             ' The file is created, or overwritten, before any row is read, so it exists even when
             ' there is no data. The Finally block removes it in that case. Code page 932 is
             ' Shift-JIS.
-            Dim oSWFILE As New StreamWriter(gPATH, False, enc)
+            oSWFILE = New StreamWriter(gPATH, False, enc)
             ' Rows run from 0 to OUTCNT inclusive, so OUTCNT is the last row index and -1 means no
             ' rows. Every body is built for each row, though only one is written.
             For a0 = 0 To OUTCNT

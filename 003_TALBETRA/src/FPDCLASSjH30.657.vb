@@ -226,6 +226,7 @@ Partial Public Class FPDCLASSjH30
                                  "HCD ASC "
 
         DJOY07036 = False
+        Dim Outf As System.IO.StreamWriter = Nothing
         Try
 
             ' Code page 932 is Shift-JIS. Every character written is an ASCII digit, minus sign,
@@ -235,7 +236,7 @@ Partial Public Class FPDCLASSjH30
             ' Append is False, so any file already at gPATH is replaced. The file is created
             ' before the query runs, so an earlier export at the same path is lost even when this
             ' run writes nothing.
-            Dim Outf As New System.IO.StreamWriter(gPATH, False, ENCODE)
+            Outf = New System.IO.StreamWriter(gPATH, False, ENCODE)
 
             ' OUTCNT counts the insurer-year rows written by this call. The Finally block uses it
             ' to choose between deleting the file and adding to JISCNT, so it must be reset before

@@ -32,13 +32,14 @@ Partial Public Class FPDCLASSjH30
 
         DJOY07036F09 = False
 
+        Dim sw03 As System.IO.StreamWriter = Nothing
         Try
             ' Code page 932 is Shift_JIS. A full-width character takes two bytes there but counts
             ' as one in String.Length.
             Dim sjisEnc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
             ' False overwrites any existing file. The file is created even when there are no
             ' records, and the Finally block deals with that case.
-            Dim sw03 As New System.IO.StreamWriter(gPATH, False, sjisEnc)
+            sw03 = New System.IO.StreamWriter(gPATH, False, sjisEnc)
 
             For i1 As Integer = 0 To OUTCNT
                 Dim BANCODE As String

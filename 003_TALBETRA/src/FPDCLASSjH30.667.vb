@@ -159,13 +159,14 @@ Partial Public Class FPDCLASSjH30
 
         hit = False
 
+        Dim file As StreamWriter = Nothing
         Try
             ' Code page 932 is Shift-JIS. Every character written here is ASCII, so each
             ' 1024-character line is also 1024 bytes.
             Dim enc As Encoding = _
                 System.Text.Encoding.GetEncoding(932)
             ' Append is False, so an existing file at gPATH is overwritten rather than extended.
-            Dim file As StreamWriter = New StreamWriter(gPATH, False, enc)
+            file = New StreamWriter(gPATH, False, enc)
 
             ' OUTCNT counts rows, not lines, and is reset on every call. The Finally block depends
             ' on it to choose between deleting the file and adding to JISCNT.

@@ -19,7 +19,7 @@ Partial Public Class FPDCLASSjH30
         '**********************************************************************************
         Dim tmpSQL As String
         Dim dr As OdbcDataReader = Nothing
-        Dim OutBF As System.IO.StreamWriter
+        Dim OutBF As System.IO.StreamWriter = Nothing
         Dim x As String = ""
         Dim W年 As String
 

@@ -13,7 +13,7 @@ Partial Public Class FPDCLASSjH30
 
         Dim drJIGYOU As OdbcDataReader = Nothing
 
-        Dim oSr As System.IO.StreamWriter
+        Dim oSr As System.IO.StreamWriter = Nothing
         Dim oUniSt As System.Text.Encoding
         Dim wks As String = ""
 

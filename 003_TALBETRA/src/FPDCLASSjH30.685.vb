@@ -42,10 +42,11 @@ Partial Public Class FPDCLASSjH30
 
         DJOY07041F09 = False
 
+        Dim swTXT As System.IO.StreamWriter = Nothing
         Try
             ' Code page 932 is Shift-JIS. False overwrites any existing file.
             Dim enc As Encoding = Encoding.GetEncoding(932)
-            Dim swTXT As New System.IO.StreamWriter(gPATH, False, enc)
+            swTXT = New System.IO.StreamWriter(gPATH, False, enc)
 
             ' OUTCNT is the last column index and is inclusive. JISYFDW needs at least 141 rows.
             For i = 0 To OUTCNT

@@ -227,6 +227,7 @@ Partial Public Class FPDCLASSjH30
         ' True only when the whole file has been written.
         DJOY07043 = False
 
+        Dim writer As System.IO.StreamWriter = Nothing
         Try
 
             Dim Encode As System.Text.Encoding
@@ -236,7 +237,7 @@ Partial Public Class FPDCLASSjH30
             ' Passing False overwrites any existing file at gPATH. The file is created before the
             ' query runs, so it exists even when no rows match, and the Finally block removes it
             ' in that case.
-            Dim writer As New System.IO.StreamWriter(gPATH, False, Encode)
+            writer = New System.IO.StreamWriter(gPATH, False, Encode)
 
             ' OUTCNT counts insurer rows for this call only; three lines are written per count.
             OUTCNT = 0

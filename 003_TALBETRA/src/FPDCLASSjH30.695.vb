@@ -29,11 +29,11 @@ Partial Public Class FPDCLASSjH30
 
         DJOY07043F09 = False
 
+        Dim objStreamWriter As System.IO.StreamWriter = Nothing
         Try
 
             ' Code page 932 is Shift-JIS.
             Const nlCODE = 932
-            Dim objStreamWriter As System.IO.StreamWriter
             Dim objEncode As System.Text.Encoding
 
             objEncode = System.Text.Encoding.GetEncoding(nlCODE)

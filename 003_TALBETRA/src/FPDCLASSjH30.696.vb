@@ -186,6 +186,7 @@ Partial Public Class FPDCLASSjH30
         MyReturn = False
 
 
+        Dim sw As System.IO.StreamWriter = Nothing
         Try
 
             ' Code page 932 is Shift-JIS. The 1024-character record length equals the byte length
@@ -196,7 +197,7 @@ Partial Public Class FPDCLASSjH30
             ' Passing False overwrites any existing file at gPATH. The file is created before the
             ' query runs, so it exists even when no rows come back; the Finally block removes it
             ' in that case.
-            Dim sw As New System.IO.StreamWriter(gPATH, False, enc)
+            sw = New System.IO.StreamWriter(gPATH, False, enc)
 
             ' OUTCNT is reset for this call. The Finally block uses it to decide whether to delete
             ' the file or add it to JISCNT.
@@ -484,6 +485,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY07045 " + ex.Message, ex)
 
         Finally
+            If sw IsNot Nothing Then sw.Dispose()
 
             '出力件数が０件の場合はファイルを削除
             If OUTCNT = 0 And System.IO.File.Exists(gPATH) Then

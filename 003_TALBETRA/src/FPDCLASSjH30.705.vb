@@ -6,7 +6,7 @@ Partial Public Class FPDCLASSjH30
     Public Function DJOY07045F09(ByVal g開始年度 As String, ByVal g終了年度 As String, ByVal gPATH As String, _
                               ByVal gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ As String, ByVal gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ As String) As Boolean
         ' Builds one line per record, sorts all lines by key, then writes them in that order.
-        Dim sr As System.IO.StreamWriter
+        Dim sr As System.IO.StreamWriter = Nothing
         Dim myreader As System.Data.Odbc.OdbcDataReader = Nothing
 
         Dim i As Integer

@@ -172,6 +172,7 @@ Partial Public Class FPDCLASSjH30
         ' returns False to its caller.
         DJOY07046 = False
 
+        Dim pStreamWriter As System.IO.StreamWriter = Nothing
         Try
 
             ' Code page 932 is Shift-JIS. Every character written is an ASCII digit, sign or
@@ -180,7 +181,7 @@ Partial Public Class FPDCLASSjH30
 
             ' The writer overwrites any existing file at gPATH. OUTCNT is reset here so that the
             ' check in Finally reflects only rows written by this call.
-            Dim pStreamWriter As New System.IO.StreamWriter(gPATH, False, sjisEnc) : OUTCNT = 0
+            pStreamWriter = New System.IO.StreamWriter(gPATH, False, sjisEnc) : OUTCNT = 0
 
             tdbReader = dbj.ExecuteSql2(SQL)
 
@@ -549,6 +550,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY07046 " & ex.Message, ex)
 
         Finally
+            If pStreamWriter IsNot Nothing Then pStreamWriter.Dispose()
 
             ' When nothing was written the file is deleted, so an empty export leaves no file
             ' behind. Otherwise the row count is added to JISCNT, which this method never resets.

@@ -42,11 +42,12 @@ Partial Public Class FPDCLASSjH30
 
         DJOY07046F09 = False
 
+        Dim NewFile As System.IO.StreamWriter = Nothing
         Try
 
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
             ' False overwrites any existing file at gPATH instead of appending to it.
-            Dim NewFile As New System.IO.StreamWriter(gPATH, False, enc)
+            NewFile = New System.IO.StreamWriter(gPATH, False, enc)
 
 
             For I = 0 To OUTCNT

@@ -208,11 +208,11 @@ Partial Public Class FPDCLASSjH30
         ' The catch rethrows, so this function either returns True or throws; False is never
         ' returned to the caller.
         DJOY0801 = False
+        Dim objSWrite As IO.StreamWriter = Nothing
         Try
             ' Code page 932 is Shift-JIS. Headers, digits and spaces are all single-byte, so each
             ' 1024-character record is also 1024 bytes as long as the flags stay single-byte.
             Dim enc As Encoding = Encoding.GetEncoding(932)
-            Dim objSWrite As IO.StreamWriter
 
             ' False overwrites any existing file at gPATH.
             objSWrite = New IO.StreamWriter(gPATH, False, enc)

@@ -37,11 +37,12 @@ Partial Public Class FPDCLASSjH30
 
         DJOY0801F10 = False
 
+        Dim destination As System.IO.StreamWriter = Nothing
         Try
             'ファイルオープン(出力)
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
             ' Code page 932 is Shift-JIS. Passing False overwrites any existing file at gPATH.
-            Dim destination As New System.IO.StreamWriter(gPATH, False, enc)
+            destination = New System.IO.StreamWriter(gPATH, False, enc)
 
             ' OUTCNT is the last record index, not a count. For OUTCNT = 4, records 0 to 4 are
             ' written. For -1 the loop never runs.

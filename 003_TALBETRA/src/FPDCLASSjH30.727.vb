@@ -153,9 +153,10 @@ Partial Public Class FPDCLASSjH30
         w_SQL = w_SQL & " ORDER BY TCD ASC , HCD ASC "
 
         DJOY08021 = False
+        Dim sw As StreamWriter = Nothing
         Try
             Dim enc As Encoding = System.Text.UTF8Encoding.GetEncoding(932)
-            Dim sw As StreamWriter = New StreamWriter(gPATH, False, enc)
+            sw = New StreamWriter(gPATH, False, enc)
             OUTCNT = 0
             DR01 = dbj.ExecuteSql2(w_SQL)
             If DR01.HasRows Then
@@ -958,6 +959,7 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             Throw New Exception("DJOY08021 " & ex.Message, ex)
         Finally
+            If sw IsNot Nothing Then sw.Dispose()
             If OUTCNT = 0 And File.Exists(gPATH) Then
                 File.Delete(gPATH)
             Else

@@ -24,10 +24,11 @@ Partial Public Class FPDCLASSjH30
         keys3(0) = "" : keys4(0) = "" : keys5(0) = ""
         ary(0) = ""
         DJOY08021F09 = False
+        Dim objWT08 As System.IO.StreamWriter = Nothing
         Try
             Dim fencoding As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
             ' False overwrites any existing file.
-            Dim objWT08 As New System.IO.StreamWriter(gPATH, False, fencoding)
+            objWT08 = New System.IO.StreamWriter(gPATH, False, fencoding)
             Dim str2 As String
             For i As Integer = 0 To OUTCNT
                 ' A result of "0" is treated as no mapping, so the record keeps its own insurer

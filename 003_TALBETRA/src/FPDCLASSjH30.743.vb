@@ -34,11 +34,12 @@ Partial Public Class FPDCLASSjH30
 
         DJOY08021FZ09 = False
 
+        Dim reader As System.IO.StreamWriter = Nothing
         Try
 
             Dim sEncode As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
             ' False overwrites any existing file. Code page 932 is Shift-JIS.
-            Dim reader As New System.IO.StreamWriter(gPATH, False, sEncode)
+            reader = New System.IO.StreamWriter(gPATH, False, sEncode)
 
             ' OUTCNT is the last index, not a count. -1 means no records and skips the loop.
             For i As Integer = 0 To OUTCNT

@@ -189,6 +189,7 @@ Partial Public Class FPDCLASSjH30
         ' was deleted.
         DJOY08022 = False
 
+        Dim bf As System.IO.StreamWriter = Nothing
         Try
 
             ' Code page 932 is Shift_JIS. Every character written is an ASCII digit, a sign, a
@@ -196,7 +197,7 @@ Partial Public Class FPDCLASSjH30
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
 
             ' Passing False overwrites any existing file at gPATH.
-            Dim bf As New System.IO.StreamWriter(gPATH, False, enc)
+            bf = New System.IO.StreamWriter(gPATH, False, enc)
 
             ' OUTCNT counts the insurer-year rows written by this call. The Finally block reads it
             ' to decide whether to delete the file.

@@ -143,10 +143,10 @@ Partial Public Class FPDCLASSjH30
         keys5(0) = ""
         ary(0) = ""
         DJOY08022F09 = False
+        Dim srBody1 As StreamWriter = Nothing
         Try
             ' データセット作成
             Dim enc1 As Encoding = Encoding.GetEncoding(932)
-            Dim srBody1 As StreamWriter = Nothing
             '新規の場合を考慮してAppend=falseを明示しておく
             srBody1 = New StreamWriter(gPATH, False, enc1)
             For i = 0 To OUTCNT

@@ -209,6 +209,7 @@ Partial Public Class FPDCLASSjH30
         '----------------------------------------------------------
         SQLSTR += " ORDER BY TCD ASC , HCD ASC "
         DJOY08031 = False
+        Dim sw As System.IO.StreamWriter = Nothing
         Try
             '----------------------------------------------------------
             ' テキストファイルオープン（住民票等移管に係るファイル）
@@ -218,7 +219,7 @@ Partial Public Class FPDCLASSjH30
             ' or CR LF, so each takes one byte and a 1024-character record is 1024 bytes. The
             ' False argument overwrites any existing file at gPATH. The file is created before the
             ' query runs, so it exists even when no rows are found.
-            Dim sw As New System.IO.StreamWriter(gPATH, False, SjutfLsuwrite)
+            sw = New System.IO.StreamWriter(gPATH, False, SjutfLsuwrite)
             ' This is the per-call row count. Finally uses it to choose between deleting the file
             ' and adding to JISCNT.
             OUTCNT = 0
@@ -984,6 +985,7 @@ Partial Public Class FPDCLASSjH30
             ' the inner exception.
             Throw New Exception("DJOY08031 " & ex.Message, ex)
         Finally
+            If sw IsNot Nothing Then sw.Dispose()
             ' 対象データが０件の場合、出力ファイルを削除 
             If OUTCNT = 0 And System.IO.File.Exists(gPATH) Then
                 ' Only an export with zero rows is removed. If an exception occurs after at least

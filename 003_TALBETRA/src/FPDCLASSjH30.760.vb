@@ -176,12 +176,13 @@ step1:
 
         DJOY08031F09 = False
 
+        Dim fs As IO.StreamWriter = Nothing
         Try
             ' Code page 932 is Shift-JIS. Widths above count characters, and the digits, signs and
             ' spaces built here take one byte each in that encoding.
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
             ' False overwrites any existing file at gPATH.
-            Dim fs As IO.StreamWriter = New IO.StreamWriter(gPATH, False, enc)
+            fs = New IO.StreamWriter(gPATH, False, enc)
 
             For row As Integer = 0 To OUTCNT
                 '保険者番号前

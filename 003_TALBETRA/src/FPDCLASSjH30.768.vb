@@ -172,6 +172,7 @@ Partial Public Class FPDCLASSjH30
         '-------------------------- 20181221 
 
         DJOY08032F09 = False
+        Dim Sw1 As StreamWriter = Nothing
         Try
 
             ' Code page 932 is Shift-JIS. Every character written is a digit, a space or a minus
@@ -179,7 +180,7 @@ Partial Public Class FPDCLASSjH30
             Dim enc As Encoding = Encoding.GetEncoding(932)
 
             ' False overwrites any existing file at gPATH.
-            Dim Sw1 As StreamWriter = New StreamWriter(gPATH, False, enc)
+            Sw1 = New StreamWriter(gPATH, False, enc)
 
             For TI As Integer = 0 To OUTCNT
                 Dim ghokensha As String

@@ -178,6 +178,7 @@ Partial Public Class FPDCLASSjH30
 
         DJOY0804 = False
 
+        Dim angcsv As System.IO.StreamWriter = Nothing
         Try
 
 
@@ -185,7 +186,7 @@ Partial Public Class FPDCLASSjH30
             Dim sjisEnc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
 
             ' 書き込むファイルが既に存在している場合は、上書きする
-            Dim angcsv As New System.IO.StreamWriter(gPATH, False, sjisEnc)
+            angcsv = New System.IO.StreamWriter(gPATH, False, sjisEnc)
 
             ' OUTCNT counts source rows, not lines: 8 rows produce 24 lines and add 8 to JISCNT.
             OUTCNT = 0

@@ -149,13 +149,14 @@ Partial Public Class FPDCLASSjH30
         ary(0) = ""
 
         DJOY0804F09 = False
+        Dim writer As StreamWriter = Nothing
         Try
             Dim i As Integer
             ' Code page 932. Digits, spaces and "-" are one byte each, so the character counts
             ' used for padding equal byte counts.
             Dim sjisEncoding As Encoding = System.Text.Encoding.GetEncoding(932)      'Shift-JIS
             ' False overwrites any existing file at gPATH.
-            Dim writer As New StreamWriter(gPATH, False, sjisEncoding)
+            writer = New StreamWriter(gPATH, False, sjisEncoding)
 
 
             ' Rows are written from index 0 through OUTCNT, so columns must have been filled from

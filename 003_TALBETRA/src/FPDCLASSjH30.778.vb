@@ -101,6 +101,7 @@ Partial Public Class FPDCLASSjH30
 
         DJOY09001 = False
 
+        Dim objFileStrm As StreamWriter = Nothing
         Try
 
             'Shift JISコードの指定
@@ -109,7 +110,7 @@ Partial Public Class FPDCLASSjH30
 
             ' The file is created, or emptied, before the query runs, so it exists even when no
             ' row matches. The Finally block depends on this when it deletes an empty result.
-            Dim objFileStrm As New StreamWriter(
+            objFileStrm = New StreamWriter(
                  gPATH,
                    False,   '上書き(False),追加(True)
                  sjisEnc)

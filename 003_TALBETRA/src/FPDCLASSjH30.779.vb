@@ -89,10 +89,11 @@ Partial Public Class FPDCLASSjH30
         strSQL &= " ORDER BY TCD ASC , HCD ASC "
 
 
+        Dim hfile As StreamWriter = Nothing
         Try
             Const ENC_Windows_31J As Integer = 932
             Dim objEncoding As Encoding = System.Text.Encoding.GetEncoding(ENC_Windows_31J)
-            Dim hfile As New StreamWriter(gPATH, False, objEncoding)
+            hfile = New StreamWriter(gPATH, False, objEncoding)
 
             '件数初期化
             OUTCNT = 0

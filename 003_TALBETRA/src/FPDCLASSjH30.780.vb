@@ -59,13 +59,14 @@ Partial Public Class FPDCLASSjH30
 
         DJOY09003 = False
 
+        Dim Fs As IO.StreamWriter = Nothing
         Try
 
             ' Every character written is an ASCII digit, sign or space, so character widths equal
             ' byte widths in code page 932.
             Dim enc As Encoding = Encoding.GetEncoding(932)                                'エンコード cp932
             ' False overwrites any existing file at gPATH.
-            Dim Fs As New IO.StreamWriter(gPATH, False, enc)     '出力ファイル
+            Fs = New IO.StreamWriter(gPATH, False, enc)     '出力ファイル
 
             ' Reset on every call so the Finally check counts only the records of this call.
             OUTCNT = 0

@@ -72,11 +72,12 @@ Partial Public Class FPDCLASSjH30
 
         DJOY09004 = False
 
+        Dim outFile As System.IO.StreamWriter = Nothing
         Try
             ' Code page 932 is Shift-JIS.
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
             ' False overwrites any existing file at gPATH.
-            Dim outFile As New System.IO.StreamWriter(gPATH, False, enc)
+            outFile = New System.IO.StreamWriter(gPATH, False, enc)
 
             Dim 和年度 As Date
             Dim HCD As String

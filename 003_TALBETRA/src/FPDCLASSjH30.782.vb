@@ -93,11 +93,12 @@ Partial Public Class FPDCLASSjH30
         ' Any exception propagates with the method name prepended, so True is returned only when
         ' the whole loop completes.
         DJOY09005 = False
+        Dim DJOY09005_sw As StreamWriter = Nothing
         Try
             ' Code page 932 is Shift_JIS.
             Dim fileEncoding As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
             ' False overwrites any existing file at gPATH.
-            Dim DJOY09005_sw As StreamWriter = New StreamWriter(gPATH, False, fileEncoding)
+            DJOY09005_sw = New StreamWriter(gPATH, False, fileEncoding)
             ' OUTCNT counts lines for this call only. JISCNT is never reset here, so it keeps a
             ' total across calls.
             OUTCNT = 0

@@ -113,7 +113,7 @@ Partial Public Class FPDCLASSjH30
 
 		Dim T1Reader As System.Data.Odbc.OdbcDataReader = Nothing
 
-		Dim sw As System.IO.StreamWriter
+		Dim sw As System.IO.StreamWriter = Nothing
 		Dim fs As System.IO.FileStream
 
 		Try
@@ -345,6 +345,7 @@ Partial Public Class FPDCLASSjH30
 			Throw New Exception("DJOY09006 " & ex.Message, ex)
 
 		Finally
+			If sw IsNot Nothing Then sw.Dispose()
 
 			' A run that writes no records leaves no file behind. JISCNT grows only when records
 			' were written.

@@ -79,12 +79,13 @@ Partial Public Class FPDCLASSjH30
 
         DJOY09011 = False
 
+        Dim sw1 As StreamWriter = Nothing
         Try
             Dim enc As Encoding = Encoding.GetEncoding(932)
             ' Overwrites any existing file, using Shift-JIS (code page 932). The file exists
             ' before the query runs, so an empty result leaves an empty file for Finally to
             ' remove.
-            Dim sw1 As StreamWriter = New StreamWriter(gPATH, False, enc)
+            sw1 = New StreamWriter(gPATH, False, enc)
             ' Reset before the query so that Finally sees only this call's count.
             OUTCNT = 0
 

@@ -65,9 +65,10 @@ Partial Public Class FPDCLASSjH30
 
         DJOY09022 = False
 
+        Dim fs1 As System.IO.StreamWriter = Nothing
         Try
             Dim sjis As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
-            Dim fs1 As New System.IO.StreamWriter(gPATH, False, sjis)
+            fs1 = New System.IO.StreamWriter(gPATH, False, sjis)
 
             'データレーダへカーソルセット
             OUTCNT = 0

@@ -79,11 +79,12 @@ Partial Public Class FPDCLASSjH30
 
         DJOY1000 = False
 
+        Dim sw As StreamWriter = Nothing
         Try
 
             'SJISでファイルを作成
             Dim enc As Encoding = Encoding.GetEncoding(932)
-            Dim sw = New StreamWriter(gPATH, False, enc)
+            sw = New StreamWriter(gPATH, False, enc)
 
             OUTCNT = 0
 
@@ -376,6 +377,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY1000 " & e.Message, e)
 
         Finally                             'エラー有無に係らず最後に実行する処理
+            If sw IsNot Nothing Then sw.Dispose()
 
             If OUTCNT = 0 And System.IO.File.Exists(gPATH) Then
                 System.IO.File.Delete(gPATH)

@@ -83,9 +83,10 @@ Partial Public Class FPDCLASSjH30
         mySQL += " ORDER BY TCD ASC , HCD ASC "
 
         DJOY2100 = False
+        Dim sw As StreamWriter = Nothing
         Try
             ' Code page 932 is Shift_JIS; False overwrites any existing file at gPATH.
-            Dim sw As StreamWriter = New StreamWriter(gPATH, False, GetEncoding(932))
+            sw = New StreamWriter(gPATH, False, GetEncoding(932))
             OUTCNT = 0
             objrs = dbj.ExecuteSql2(mySQL)
             If objrs.HasRows Then
@@ -172,6 +173,7 @@ Partial Public Class FPDCLASSjH30
             ' exception.
             Throw New System.Exception("DJOY2100 " & ex.Message, ex)
         Finally
+            If sw IsNot Nothing Then sw.Dispose()
             ' This runs even while an exception is being rethrown. With no rows written the file
             ' is deleted, so an empty result leaves no file; otherwise the count is added to
             ' JISCNT.

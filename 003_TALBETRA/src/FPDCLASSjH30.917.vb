@@ -209,13 +209,14 @@ Partial Public Class FPDCLASSjH30
         DJOY090111 = False
 
         'ｴﾗｰﾄﾗｯﾌﾟ開始
+        Dim sw As StreamWriter = Nothing
         Try
             ' 出力用のストリーム(ファイル)をオープンする
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
             ' Code page 932 is Shift-JIS. Passing False overwrites any earlier file at gPATH.
             ' Every character written is an ASCII digit, space, "-" or CR-LF, so each record is
             ' 1,024 bytes followed by CR-LF.
-            Dim sw As New StreamWriter(gPATH, False, enc)
+            sw = New StreamWriter(gPATH, False, enc)
 
             ' OUTCNT counts database rows, one for each six-record block, not lines. It must be
             ' zero before the first read, because the Finally block takes zero to mean nothing was
@@ -537,6 +538,7 @@ Partial Public Class FPDCLASSjH30
             ' the inner one. The Finally block runs before the exception leaves.
             Throw New Exception("DJOY090111 " & ex.Message, ex)
         Finally
+            If sw IsNot Nothing Then sw.Dispose()
             ' When no row was written, the file is removed so no empty file is left behind.
             ' Otherwise this call's row count is added to JISCNT.
             If OUTCNT = 0 And File.Exists(gPATH) Then

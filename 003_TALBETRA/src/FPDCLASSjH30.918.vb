@@ -184,12 +184,12 @@ Partial Public Class FPDCLASSjH30
         ' Errors inside the Try are rethrown, and the label below always sets True. Callers
         ' therefore see either True or an exception, never this False.
         DJOY090112 = False
+        Dim sw As StreamWriter = Nothing
         Try
             'ファイルオープン
             Dim enc As Encoding = System.Text.Encoding.GetEncoding(932)
             ' Code page 932 is Shift-JIS. Every character written here is ASCII, so each
             ' character takes one byte.
-            Dim sw As StreamWriter
             ' Append is False, so an existing file at gPATH is overwritten. The file is
             ' created before the query runs, which is why an empty result still leaves a file
             ' for the Finally block to delete.
@@ -974,6 +974,7 @@ Partial Public Class FPDCLASSjH30
             ' the inner exception. The Finally block runs before the new exception leaves.
             Throw New Exception("DJOY090112 " & ex.Message, ex)
         Finally
+            If sw IsNot Nothing Then sw.Dispose()
             ' This also runs after a failure. With OUTCNT at 0 the file is removed. Otherwise
             ' the file stays and OUTCNT is added to JISCNT, even when the failure came after
             ' some rows were counted. Because And evaluates both sides, File.Exists is checked

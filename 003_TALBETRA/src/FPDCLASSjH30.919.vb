@@ -150,11 +150,11 @@ Partial Public Class FPDCLASSjH30
 
         DJOY090121 = False
 
+        Dim objStreamWriter As StreamWriter = Nothing
         Try
             ' Code page 932 is Shift-JIS. Every character written is ASCII, so the character
             ' counts below equal the byte widths in the file.
             Dim sjis As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
-            Dim objStreamWriter As StreamWriter
             ' The file is opened before the query runs, so it exists even when nothing matches,
             ' and the Finally block then removes it. False overwrites an existing file.
             objStreamWriter = New StreamWriter(gPATH, False, sjis)
@@ -484,6 +484,7 @@ Partial Public Class FPDCLASSjH30
             ' inner exception.
             Throw New Exception("DJOY090121 " & ex.Message, ex)
         Finally
+            If objStreamWriter IsNot Nothing Then objStreamWriter.Dispose()
             ' This also runs after a failure. If no insurer was written, the file is deleted.
             ' Otherwise the count, even a partial one, is added to JISCNT.
             If OUTCNT = 0 And File.Exists(gPATH) Then

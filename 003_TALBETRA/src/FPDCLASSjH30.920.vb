@@ -172,6 +172,7 @@ Partial Public Class FPDCLASSjH30
         ' a caller.
         DJOY090122 = False
 
+        Dim writer As StreamWriter = Nothing
         Try
 
             ' Code page 932 is Shift-JIS. Every character written is ASCII (digits, "-", spaces,
@@ -179,7 +180,7 @@ Partial Public Class FPDCLASSjH30
             Dim utf As Encoding = System.Text.Encoding.GetEncoding(932)
             ' Append is False, so an existing file at gPATH is replaced even if this run ends up
             ' writing nothing.
-            Dim writer As StreamWriter = _
+            writer = _
              New StreamWriter(gPATH, False, utf)
 
             'レコードセットする

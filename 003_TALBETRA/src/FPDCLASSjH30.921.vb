@@ -132,13 +132,14 @@ Partial Public Class FPDCLASSjH30
         ' The result stays False unless the body finishes. A zero-row run still returns True, with
         ' its file deleted.
         DJOY1100 = False
+        Dim sw As System.IO.StreamWriter = Nothing
         Try
             ' Code page 932 is Shift-JIS. Every field written is ASCII digits, signs or spaces, so
             ' each character is one byte and the widths above are byte widths.
             Dim sjis As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
             ' The file is overwritten, not appended, and it is created before the query runs. If
             ' no row is written, Finally deletes it.
-            Dim sw As New System.IO.StreamWriter(gPATH, False, sjis)
+            sw = New System.IO.StreamWriter(gPATH, False, sjis)
             ' OUTCNT is reset here so that Finally judges and adds only this run's rows.
             OUTCNT = 0
             rs = dbj.ExecuteSql2(MySQL)
@@ -323,6 +324,7 @@ Partial Public Class FPDCLASSjH30
             ' the inner exception.
             Throw New Exception("DJOY1100 " & ex.Message, ex)
         Finally
+            If sw IsNot Nothing Then sw.Dispose()
             ' Finally also runs after an exception. With no row written, the file is removed.
             ' Otherwise this run's count is added to JISCNT, which is never reset here and so
             ' accumulates across calls.

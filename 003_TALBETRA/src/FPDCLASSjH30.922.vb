@@ -95,10 +95,11 @@ Partial Public Class FPDCLASSjH30
         ' Failure always ends in an exception, so callers only ever see True or an exception.
         DJOY1120 = False
 
+        Dim sw As System.IO.StreamWriter = Nothing
         Try
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932) 'Shift JIS
             ' Append is False, so an existing file is overwritten even when no rows follow.
-            Dim sw As New System.IO.StreamWriter(gPATH, False, enc)
+            sw = New System.IO.StreamWriter(gPATH, False, enc)
 
             OUTCNT = 0
             readJY12 = dbj.ExecuteSql2(strSQL)
@@ -197,6 +198,7 @@ Partial Public Class FPDCLASSjH30
             ' export failed.
             Throw New Exception("DJOY1120 " & ex.Message, ex)
         Finally
+            If sw IsNot Nothing Then sw.Dispose()
             ' Also runs after a failure: a file holding at least one record stays and its count is
             ' still added to JISCNT.
             If (OUTCNT = 0) And (File.Exists(gPATH)) Then

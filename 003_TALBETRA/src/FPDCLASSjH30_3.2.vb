@@ -131,13 +131,14 @@ Partial Public Class FPDCLASSjH30
         strSQL = strSQL & " ORDER BY TCD ASC , HCD ASC "
         ' The result stays False unless the end of the function is reached.
         DJOY06031Z = False
+        Dim sw As StreamWriter = Nothing
         Try
 
             ' Code page 932 is Shift-JIS. The column positions in the trailing comments assume
             ' this encoding.
             Dim enc As Encoding = GetEncoding(932)
             '★ファイルの書込み
-            Dim sw As New StreamWriter(gPATH, False, enc)
+            sw = New StreamWriter(gPATH, False, enc)
 
             ' OUTCNT is cleared before anything can fail, because Finally uses it to decide
             ' whether to delete the file or add to JISCNT.
@@ -356,6 +357,7 @@ Partial Public Class FPDCLASSjH30
             ' callers can tell which export failed.
             Throw New Exception("DJOY06031Z " & ex.Message, ex)
         Finally
+            If sw IsNot Nothing Then sw.Dispose()
             ' A file with no records is removed rather than left empty. When at least one record
             ' was written, the file is kept and its count is added to JISCNT.
             If OUTCNT = 0 And System.IO.File.Exists(gPATH) Then

@@ -20,7 +20,7 @@ Partial Public Class FPDCLASSjH30
 
 
         Dim EUC As Encoding
-        Dim SW As StreamWriter
+        Dim SW As StreamWriter = Nothing
         Dim str保険者番号 As String
 
         Dim i As Integer

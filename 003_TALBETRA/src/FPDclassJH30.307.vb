@@ -69,13 +69,14 @@ Partial Public Class FPDCLASSjH30
         ' their order within that group is not fixed by the query.
         strSQL = strSQL & " ORDER BY TCD ASC , HCD ASC "
         DJOY0300 = False
+        Dim SWj As System.IO.StreamWriter = Nothing
         Try
             Dim Enc As System.Text.Encoding
             ' Code page 932 is Shift_JIS. Every character written is an ASCII digit, sign or
             ' space, so the byte width equals the character width counted above.
             Enc = System.Text.Encoding.GetEncoding(932)
             ' False overwrites any existing file at gPATH.
-            Dim SWj As New System.IO.StreamWriter(gPATH, False, Enc)
+            SWj = New System.IO.StreamWriter(gPATH, False, Enc)
             ' The count is reset per call because the Finally block decides from it whether to
             ' delete the file.
             OUTCNT = 0

@@ -218,6 +218,7 @@ LHA_UN01_EXIT:
                     GoTo LHA_UN02_EXIT
                 End If
             End If
+            Dim fsw As IO.StreamWriter = Nothing
             Try
                 ' limitR counts every qualifying entry in the whole list, not just this batch. It
                 ' decides when all batches are done.
@@ -352,7 +353,7 @@ LHA_UN01_EXIT:
                                     moData = frs.ReadToEnd()
                                     frs.Close()
 
-                                    Dim fsw As New IO.StreamWriter(strFold & "\" & pFoldNo & "\" & fl.Name, True, strEncode)
+                                    fsw = New IO.StreamWriter(strFold & "\" & pFoldNo & "\" & fl.Name, True, strEncode)
                                     fsw.Write(bkData + moData)
                                     fsw.Close()
                                     '/******************************************************************/
