@@ -497,8 +497,8 @@ Partial Public Class FPDCLASSjH30
             If OUTCNT = -1 And (File.Exists(gPATH)) Then
                 System.IO.File.Delete(gPATH)
             Else
-                ' JISCNT adds OUTCNT as it stands across calls.
-                JISCNT = JISCNT + OUTCNT
+                ' JISCNT adds the row count, OUTCNT + 1, across calls.
+                JISCNT = JISCNT + OUTCNT + 1
             End If
 
             If Not dbReader Is Nothing Then

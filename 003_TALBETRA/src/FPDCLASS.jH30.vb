@@ -226,7 +226,7 @@ Partial Public Class FPDCLASSjH30
                 System.IO.File.Exists(gPATH) = True Then
                 System.IO.File.Delete(gPATH)
             Else
-                JISCNT = JISCNT + OUTCNT
+                JISCNT = JISCNT + OUTCNT + 1
             End If
             If myReader IsNot Nothing Then
                 myReader.Dispose()

@@ -306,7 +306,7 @@ Partial Public Class FPDCLASSjH30
             If OUTCNT = -1 And System.IO.File.Exists(gPATH) Then
                 System.IO.File.Delete(gPATH)
             Else
-                JISCNT = JISCNT + OUTCNT
+                JISCNT = JISCNT + OUTCNT + 1
             End If
 
             If Not p Is Nothing Then p.Dispose()

@@ -159,7 +159,7 @@ Partial Public Class FPDCLASSjH30   '(20180424)'
                 File.Delete(gPATH)
             Else
                 ' JISCNT grows here even when writing stopped on an exception.
-                JISCNT = JISCNT + OUTCNT
+                JISCNT = JISCNT + OUTCNT + 1
             End If
             If IsNothing(READSTR) = False Then READSTR.Dispose()
         End Try

@@ -111,7 +111,7 @@ Partial Public Class FPDCLASSjH30
             If OUTCNT = -1 And File.Exists(gPATH) Then
                 File.Delete(gPATH)
             Else
-                JISCNT = JISCNT + OUTCNT
+                JISCNT = JISCNT + OUTCNT + 1
             End If
             If dbReader IsNot Nothing Then dbReader.Dispose()
         End Try

@@ -147,7 +147,7 @@ Partial Public Class FPDCLASSjH30
             If OUTCNT = -1 And System.IO.File.Exists(gPATH) = True Then
                 System.IO.File.Delete(gPATH)
             Else
-                JISCNT = JISCNT + OUTCNT
+                JISCNT = JISCNT + OUTCNT + 1
             End If
             If odr IsNot Nothing Then
                 odr.Dispose()

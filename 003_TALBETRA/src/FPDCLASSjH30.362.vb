@@ -170,14 +170,15 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY06011113 " & ex.Message, ex)
 
         Finally
+            If sw IsNot Nothing Then sw.Dispose()
 
             ' Runs even after an exception or the GoTo below. With OUTCNT = -1 no row was written,
-            ' so the empty file just created is deleted. Any other value is added to JISCNT as it
-            ' stands.
+            ' so the empty file just created is deleted. Otherwise OUTCNT + 1, the row count, is
+            ' added to JISCNT.
             If OUTCNT = -1 And File.Exists(gPATH) = True Then
                 File.Delete(gPATH)
             Else
-                JISCNT = JISCNT + OUTCNT
+                JISCNT = JISCNT + OUTCNT + 1
             End If
 
             If rs IsNot Nothing Then rs.Dispose()

@@ -105,12 +105,13 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             Throw New Exception("DJOY0601217 " & ex.Message, ex)
         Finally
+            If SW1 IsNot Nothing Then SW1.Dispose()
             ' This runs even after an error. With OUTCNT = -1 no rows exist, so the empty file is
-            ' removed. Otherwise OUTCNT is added to JISCNT.
+            ' removed. Otherwise OUTCNT + 1, the row count, is added to JISCNT.
             If OUTCNT = -1 And File.Exists(gPATH) Then
                 File.Delete(gPATH)
             Else
-                JISCNT = JISCNT + OUTCNT
+                JISCNT = JISCNT + OUTCNT + 1
             End If
             If IsNothing(OdbcDR) = False Then OdbcDR.Dispose() : OdbcDR = Nothing
         End Try

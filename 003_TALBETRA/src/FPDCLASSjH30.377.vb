@@ -104,7 +104,7 @@ Partial Public Class FPDCLASSjH30
             If OUTCNT = -1 And IO.File.Exists(gPATH) Then
                 IO.File.Delete(gPATH)
             Else
-                JISCNT = JISCNT + OUTCNT
+                JISCNT = JISCNT + OUTCNT + 1
             End If
             If OdbcReader IsNot Nothing Then OdbcReader.Dispose()
         End Try

@@ -132,7 +132,7 @@ Partial Public Class FPDCLASSjH30
 
                 File.Delete(gPATH)
             Else
-                JISCNT = JISCNT + OUTCNT
+                JISCNT = JISCNT + OUTCNT + 1
             End If
             If dbRead IsNot Nothing Then
                 dbRead.Dispose()

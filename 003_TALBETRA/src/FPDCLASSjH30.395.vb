@@ -110,7 +110,7 @@ Partial Public Class FPDCLASSjH30
                 'データがない場合
                 System.IO.File.Delete(gPATH)
             Else
-                JISCNT += OUTCNT
+                JISCNT += OUTCNT + 1
             End If
             If SQLcmd IsNot Nothing Then SQLcmd.Dispose()
         End Try

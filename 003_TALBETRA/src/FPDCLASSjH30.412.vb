@@ -330,7 +330,7 @@ Partial Public Class FPDCLASSjH30
             If OUTCNT = -1 And File.Exists(gPATH) = True Then '-- データゼロ件で次処理に行った場合
                 File.Delete(gPATH) '------------------ 0KBファイル削除
             Else
-                JISCNT += OUTCNT
+                JISCNT += OUTCNT + 1
             End If
             If Not (sREADER Is Nothing) Then
                 sREADER.Dispose()

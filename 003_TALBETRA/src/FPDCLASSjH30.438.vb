@@ -854,9 +854,9 @@ Partial Public Class FPDCLASSjH30
             If OUTCNT = -1 And System.IO.File.Exists(gPATH) = True Then
                 System.IO.File.Delete(gPATH)
             Else
-                ' This adds OUTCNT, which is the last index. For example, five rows written
-                ' (OUTCNT = 4) add 4.
-                JISCNT = JISCNT + OUTCNT
+                ' This adds OUTCNT + 1, the row count. For example, five rows written
+                ' (OUTCNT = 4) add 5.
+                JISCNT = JISCNT + OUTCNT + 1
             End If
 
             If Not myReader Is Nothing Then

@@ -168,8 +168,8 @@ Partial Public Class FPDCLASSjH30
                 File.Delete(gPATH)
             Else
                 ' Finally also runs when an exception is thrown, so this total is increased even
-                ' when the write fails. Three records (OUTCNT = 2) add 2.
-                JISCNT += OUTCNT
+                ' when the write fails. Three records (OUTCNT = 2) add 3.
+                JISCNT += OUTCNT + 1
             End If
             If dr IsNot Nothing Then dr.Dispose()
         End Try

@@ -155,14 +155,15 @@ Partial Public Class FPDCLASSjH30
             ' exception.
             Throw New Exception("DJOY07013F14 " & ex.Message, ex)
         Finally
+            If sw IsNot Nothing Then sw.Dispose()
             ' This runs in Finally, so it also runs after an exception. With OUTCNT = -1 the file
             ' already created when the writer opened is deleted, so no empty report is left
-            ' behind. Otherwise JISCNT grows by OUTCNT itself, the last index, so 5 records
-            ' (OUTCNT 4) add 4.
+            ' behind. Otherwise JISCNT grows by OUTCNT + 1, the row count, so 5 records
+            ' (OUTCNT 4) add 5.
             If OUTCNT = -1 And System.IO.File.Exists(gPATH) = True Then
                 System.IO.File.Delete(gPATH)
             Else
-                JISCNT += OUTCNT
+                JISCNT += OUTCNT + 1
             End If
 
             If r IsNot Nothing Then

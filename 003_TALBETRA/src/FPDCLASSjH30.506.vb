@@ -182,14 +182,15 @@ Partial Public Class FPDCLASSjH30
             ' as the inner exception.
             Throw New Exception("DJOY070211F13 " & ex.Message, ex)
         Finally
+            If sw IsNot Nothing Then sw.Dispose()
             ' With OUTCNT = -1 no row is written, so the empty file just created is deleted and
-            ' the count is left unchanged. Otherwise JISCNT grows by OUTCNT. Because this runs in
+            ' the count is left unchanged. Otherwise JISCNT grows by OUTCNT + 1. Because this runs in
             ' Finally, that also happens when the export throws.
             If OUTCNT = -1 And System.IO.File.Exists(gPATH) Then
                 System.IO.File.Delete(gPATH)
                 '件数を記録しない
             Else
-                JISCNT = JISCNT + OUTCNT
+                JISCNT = JISCNT + OUTCNT + 1
             End If
 
             If dr IsNot Nothing Then dr.Dispose()

@@ -248,7 +248,7 @@ Partial Public Class FPDCLASSjH30
             ' the file was never created.
             If OUTCNT = -1 And System.IO.File.Exists(gPATH) = True Then
                 File.Delete(gPATH)
-            Else : JISCNT = JISCNT + OUTCNT
+            Else : JISCNT = JISCNT + OUTCNT + 1
             End If
             If Not r Is Nothing Then r.Dispose()
         End Try

@@ -149,7 +149,7 @@ Partial Public Class FPDCLASSjH30
             If OUTCNT = -1 And System.IO.File.Exists(gPATH) = True Then
                 System.IO.File.Delete(gPATH)
             Else
-                JISCNT += OUTCNT
+                JISCNT += OUTCNT + 1
             End If
 
             If Not (myReader Is Nothing) Then

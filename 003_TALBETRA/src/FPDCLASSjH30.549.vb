@@ -242,14 +242,15 @@ Partial Public Class FPDCLASSjH30
             ' inner exception.
             Throw New System.Exception("DJOY07022F09 " & ex.Message, ex)
         Finally
+            If swResult IsNot Nothing Then swResult.Dispose()
 
             ' This runs even after a failure. With OUTCNT = -1 the empty file created by the
-            ' StreamWriter is removed. Otherwise JISCNT grows by OUTCNT, the last index rather
-            ' than the row count: 3 rows (OUTCNT = 2) add 2.
+            ' StreamWriter is removed. Otherwise JISCNT grows by OUTCNT + 1, the row
+            ' count: 3 rows (OUTCNT = 2) add 3.
             If OUTCNT = -1 And System.IO.File.Exists(gPATH) Then
                 System.IO.File.Delete(gPATH)
             Else
-                JISCNT = JISCNT + OUTCNT
+                JISCNT = JISCNT + OUTCNT + 1
             End If
 
             If dr Is Nothing Then

@@ -233,15 +233,16 @@ Partial Public Class FPDCLASSjH30
             ' Keeps the method name in the message and the original exception as the inner one.
             Throw New Exception("DJOY07024F09 " + ex.Message, ex)
         Finally
+            If writer IsNot Nothing Then writer.Dispose()
 
             ' This also runs when writing failed. With no rows, the StreamWriter has already
-            ' created an empty file, so that file is deleted. Otherwise OUTCNT is added to JISCNT,
+            ' created an empty file, so that file is deleted. Otherwise OUTCNT + 1 is added to JISCNT,
             ' even after a failure partway through.
             If OUTCNT = -1 And System.IO.File.Exists(gPATH) = True Then
                 System.IO.File.Delete(gPATH)
             Else
                 '全体のダウンロード件数
-                JISCNT = JISCNT + OUTCNT
+                JISCNT = JISCNT + OUTCNT + 1
             End If
             If DR IsNot Nothing Then DR.Dispose()
         End Try

@@ -197,8 +197,8 @@ Partial Public Class FPDCLASSjH30
             If OUTCNT = -1 And File.Exists(gPATH) = True Then
                 File.Delete(gPATH)
             Else
-                ' OUTCNT is added to the running JISCNT total as it stands.
-                JISCNT = CInt(JISCNT) + OUTCNT
+                ' The row count, OUTCNT + 1, is added to the running JISCNT total.
+                JISCNT = CInt(JISCNT) + OUTCNT + 1
             End If
 
             If Not objReader Is Nothing Then

@@ -277,7 +277,7 @@ Partial Public Class FPDCLASSjH30
                 File.Delete(gPATH)
             Else
                 'ヘッダーレコードとデータを件数に加えているため
-                JISCNT = JISCNT + OUTCNT
+                JISCNT = JISCNT + OUTCNT + 1
             End If
 
             If Not Dr Is Nothing Then Dr.Dispose()

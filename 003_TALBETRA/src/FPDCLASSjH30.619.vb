@@ -174,7 +174,7 @@ Partial Public Class FPDCLASSjH30
             If OUTCNT = -1 And IO.File.Exists(gPATH) = True Then
                 System.IO.File.Delete(gPATH)
             Else
-                JISCNT = JISCNT + OUTCNT
+                JISCNT = JISCNT + OUTCNT + 1
             End If
 
             If dr IsNot Nothing Then dr.Dispose()

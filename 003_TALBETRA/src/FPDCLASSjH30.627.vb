@@ -189,7 +189,7 @@ Partial Public Class FPDCLASSjH30
             If OUTCNT = -1 And IO.File.Exists(gPATH) Then
                 IO.File.Delete(gPATH)
             Else
-                JISCNT += OUTCNT
+                JISCNT += OUTCNT + 1
             End If
             If reader IsNot Nothing Then reader.Dispose()
 

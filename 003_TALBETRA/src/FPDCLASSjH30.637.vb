@@ -318,7 +318,7 @@ Partial Public Class FPDCLASSjH30
             If OUTCNT = -1 And File.Exists(gPATH) = True Then
                 File.Delete(gPATH)
             Else
-                JISCNT = JISCNT + OUTCNT
+                JISCNT = JISCNT + OUTCNT + 1
             End If
 
             If dr IsNot Nothing Then

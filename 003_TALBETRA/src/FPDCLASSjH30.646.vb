@@ -210,13 +210,14 @@ Partial Public Class FPDCLASSjH30
             ' the inner exception.
             Throw New Exception("DJOY07034F09" & " " & ex.Message, ex)
         Finally
+            If FS IsNot Nothing Then FS.Dispose()
             ' This also runs after a failure. With no records the empty file is removed. Otherwise
-            ' JISCNT grows by OUTCNT, the last index rather than the count, so five records
-            ' (OUTCNT = 4) add 4.
+            ' JISCNT grows by OUTCNT + 1, the count, so five records
+            ' (OUTCNT = 4) add 5.
             If OUTCNT = -1 And System.IO.File.Exists(gPATH) = True Then
                 System.IO.File.Delete(gPATH)
             Else
-                JISCNT = JISCNT + OUTCNT
+                JISCNT = JISCNT + OUTCNT + 1
             End If
             '終了処理
             If Not (RS Is Nothing) Then RS.Dispose()

@@ -204,7 +204,7 @@ Partial Public Class FPDCLASSjH30
                 ' Finally runs whether or not an error was rethrown.
                 File.Delete(gPATH)
             Else
-                JISCNT = JISCNT + OUTCNT
+                JISCNT = JISCNT + OUTCNT + 1
             End If
             If dr IsNot Nothing Then
                 dr.Dispose()

@@ -562,7 +562,7 @@ Partial Public Class FPDCLASSjH30
             If OUTCNT = -1 And System.IO.File.Exists(gPATH) = True Then
                 System.IO.File.Delete(gPATH)
             Else
-                JISCNT = JISCNT + OUTCNT
+                JISCNT = JISCNT + OUTCNT + 1
             End If
 
             If dr03 IsNot Nothing Then dr03.Dispose()

@@ -224,9 +224,9 @@ Partial Public Class FPDCLASSjH30
             If OUTCNT = -1 And File.Exists(gPATH) Then
                 File.Delete(gPATH)
             Else
-                ' Adds the last index, not the row count. For example, three rows give OUTCNT = 2
-                ' and add 2.
-                JISCNT = JISCNT + OUTCNT
+                ' Adds the row count, OUTCNT + 1. For example, three rows give OUTCNT = 2
+                ' and add 3.
+                JISCNT = JISCNT + OUTCNT + 1
             End If
             If drJIGYOU IsNot Nothing Then
                 drJIGYOU.Dispose()

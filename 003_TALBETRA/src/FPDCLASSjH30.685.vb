@@ -163,8 +163,8 @@ Partial Public Class FPDCLASSjH30
             If OUTCNT = -1 And IO.File.Exists(gPATH) Then
                 IO.File.Delete(gPATH)
             Else
-                ' Adds OUTCNT, which is the highest record index. For records 0 to 4 it adds 4.
-                JISCNT = JISCNT + OUTCNT
+                ' Adds OUTCNT + 1, the record count. For records 0 to 4 it adds 5.
+                JISCNT = JISCNT + OUTCNT + 1
             End If
 
             If MyOLEDB IsNot Nothing Then

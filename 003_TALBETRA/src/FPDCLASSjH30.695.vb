@@ -155,12 +155,13 @@ Partial Public Class FPDCLASSjH30
             ' inner exception.
             Throw New Exception("DJOY07043F09 " + ex.Message, ex)
         Finally
+            If objStreamWriter IsNot Nothing Then objStreamWriter.Dispose()
             ' This runs even after an exception. With no rows the output file is removed.
-            ' Otherwise OUTCNT is added to JISCNT.
+            ' Otherwise OUTCNT + 1 is added to JISCNT.
             If OUTCNT = -1 And System.IO.File.Exists(gPATH) Then
                 System.IO.File.Delete(gPATH)
             Else
-                JISCNT = JISCNT + OUTCNT
+                JISCNT = JISCNT + OUTCNT + 1
             End If
             If DR1 IsNot Nothing Then
                 DR1.Dispose()

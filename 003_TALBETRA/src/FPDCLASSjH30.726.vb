@@ -224,13 +224,14 @@ Partial Public Class FPDCLASSjH30
             ' InnerException.
             Throw New Exception("DJOY0801F10 " & ex.Message, ex)
         Finally
+            If destination IsNot Nothing Then destination.Dispose()
             ' Runs after success or after an exception. When there are no records, the file just
-            ' created is deleted. Otherwise JISCNT grows by OUTCNT, the last index: four for five
+            ' created is deleted. Otherwise JISCNT grows by OUTCNT + 1: five for five
             ' records.
             If OUTCNT = -1 And System.IO.File.Exists(gPATH) = True Then
                 System.IO.File.Delete(gPATH)
             Else
-                JISCNT = JISCNT + OUTCNT
+                JISCNT = JISCNT + OUTCNT + 1
             End If
 
             If iODBCRS1 IsNot Nothing Then

@@ -198,13 +198,14 @@ Partial Public Class FPDCLASSjH30
             ' Keeps the original exception as inner and prefixes the function name to the message.
             Throw New Exception("DJOY08021FZ09 " & ex.Message, ex)
         Finally
+            If reader IsNot Nothing Then reader.Dispose()
             ' This runs even after an exception. With no records the file opened above is still
-            ' created empty, so it is removed here. Otherwise JISCNT grows by OUTCNT, which is the
-            ' highest index (record count minus one).
+            ' created empty, so it is removed here. Otherwise JISCNT grows by OUTCNT + 1, the
+            ' record count.
             If OUTCNT = -1 And System.IO.File.Exists(gPATH) = True Then  '0レコードワークファイルを削除
                 System.IO.File.Delete(gPATH)
             Else
-                JISCNT = JISCNT + OUTCNT 'カウントアップ 20150615  複数保険者対策カウント
+                JISCNT = JISCNT + OUTCNT + 1 'カウントアップ 20150615  複数保険者対策カウント
             End If
 
             If da IsNot Nothing Then da.Dispose()

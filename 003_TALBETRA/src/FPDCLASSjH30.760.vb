@@ -311,14 +311,15 @@ step1:
         Catch ex As Exception
             Throw New Exception("DJOY08031F09 " & ex.Message, ex)
         Finally
+            If fs IsNot Nothing Then fs.Dispose()
 
             ' This runs after success and after an error. With OUTCNT at -1 the write loop does
-            ' not run and the file just created is deleted. Otherwise OUTCNT is added to JISCNT,
+            ' not run and the file just created is deleted. Otherwise OUTCNT + 1 is added to JISCNT,
             ' which totals across calls.
             If OUTCNT = -1 And File.Exists(gPATH) = True Then
                 File.Delete(gPATH)
             Else
-                JISCNT = JISCNT + OUTCNT
+                JISCNT = JISCNT + OUTCNT + 1
             End If
 
             If Jdr Is Nothing Then

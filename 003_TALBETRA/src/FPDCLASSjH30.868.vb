@@ -216,7 +216,7 @@ Partial Public Class FPDCLASSjH30
             If OUTCNT = -1 And IO.File.Exists(pPATH) Then
                 IO.File.Delete(pPATH)
             Else
-                JISCNT = JISCNT + OUTCNT
+                JISCNT = JISCNT + OUTCNT + 1
             End If
 
             If cmd IsNot Nothing Then

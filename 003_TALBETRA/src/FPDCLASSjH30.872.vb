@@ -369,7 +369,7 @@ Partial Public Class FPDCLASSjH30
                 System.IO.File.Delete(pPATH)
             Else
                 ' JISCNT is never reset here, so it adds up over calls.
-                JISCNT = JISCNT + OUTCNT
+                JISCNT = JISCNT + OUTCNT + 1
             End If
 
             If rs IsNot Nothing Then

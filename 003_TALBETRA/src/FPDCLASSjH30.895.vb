@@ -298,7 +298,7 @@ Partial Public Class FPDCLASSjH30
             If OUTCNT = -1 And System.IO.File.Exists(pPATH) = True Then
                 System.IO.File.Delete(pPATH)
             Else
-                JISCNT = JISCNT + OUTCNT
+                JISCNT = JISCNT + OUTCNT + 1
             End If
             If Not dr Is Nothing Then dr.Dispose()
         End Try

@@ -434,7 +434,7 @@ Partial Public Class FPDCLASSjH30
             If OUTCNT = -1 And System.IO.File.Exists(pPATH) = True Then
                 System.IO.File.Delete(pPATH)
             Else
-                JISCNT = JISCNT + OUTCNT
+                JISCNT = JISCNT + OUTCNT + 1
             End If
             If rec IsNot Nothing Then
                 rec.Dispose()

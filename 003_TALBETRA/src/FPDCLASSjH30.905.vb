@@ -103,7 +103,7 @@ Partial Public Class FPDCLASSjH30
             If OUTCNT = -1 And File.Exists(pPATH) Then
                 Call File.Delete(pPATH)  ' ファイル削除
             Else
-                JISCNT = JISCNT + OUTCNT
+                JISCNT = JISCNT + OUTCNT + 1
             End If
 
             If dr IsNot Nothing Then
