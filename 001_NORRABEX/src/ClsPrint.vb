@@ -281,6 +281,7 @@ Public Class ClsPrint
             ' prefix their name, giving messages such as "HT02印6PrintExec".
             Throw New Exception("PrintExec", ex)
         Finally
+            If fo IsNot Nothing Then fo.Dispose()
             rd = Nothing
             ds.Dispose()
         End Try

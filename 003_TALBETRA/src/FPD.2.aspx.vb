@@ -492,6 +492,7 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             Throw New Exception("DJOK2238 " & ex.Message, ex)
         Finally
+            If writer IsNot Nothing Then writer.Dispose()
             ' If no rows were loaded, the empty file just created is deleted. This step also runs
             ' after an exception.
             If OUTCNT = -1 And (File.Exists(gPATH)) Then

@@ -126,6 +126,7 @@ Partial Public Class FPDCLASSjH30
 
                     SQL &= " AND t1.DIV=" & gDIV
 
+                    If t1 IsNot Nothing Then t1.Dispose()
                     t1 = dbj.ExecuteSql2(SQL)
                     WW_DIV = ""
                     Dim JIGYO(1) As String
@@ -232,6 +233,7 @@ Partial Public Class FPDCLASSjH30
             ' the inner exception.
             Throw New Exception("DJOY06011101 " & ex.Message, ex)
         Finally
+            If t1 IsNot Nothing Then t1.Dispose()
             ' The main reader is disposed whether the loop finishes or throws.
             If tb1 IsNot Nothing Then
                 tb1.Dispose()

@@ -120,11 +120,13 @@ Partial Public Class FPDCLASSjH30
                     p_sql = p_sql & " AND t1.HCD=" & r("tb1_HCD")
                     p_sql = p_sql & " AND t1.DIV=" & gDIV
 
+                    If r2 IsNot Nothing Then r2.Dispose()
                     r2 = dbj.ExecuteSql2(p_sql)
 
-                    ' Only element 0 is used. It stays Nothing when there is no matching row or
+                    ' Only element 0 is used. It stays "0" when there is no matching row or
                     ' J2191 is DB null.
                     Dim wkJ2190(1) As String
+                    wkJ2190(0) = "0"
                     ' Only the first matching JISY07012 row is read.
                     If (r2.HasRows = True) AndAlso r2.Read Then
                         If IsDBNull(r2("t1_J2191")) = False Then
@@ -265,6 +267,7 @@ Partial Public Class FPDCLASSjH30
             ' InnerException.
             Throw New Exception("DJOY06011102 " & ex.Message, ex)
         Finally
+            If r2 IsNot Nothing Then r2.Dispose()
             '終了処理
             If r IsNot Nothing Then r.Dispose()
         End Try

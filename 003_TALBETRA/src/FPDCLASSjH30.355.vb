@@ -115,6 +115,7 @@ Partial Public Class FPDCLASSjH30
                     strsq2 = strsq2 + " AND" _
                      & " t1.DIV=" & gDIV
 
+                    If dr12 IsNot Nothing Then dr12.Dispose()
                     dr12 = dbj.ExecuteSql2(strsq2)
 
                     Dim arg As String() = New String(1) {}
@@ -194,6 +195,7 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             Throw New Exception("DJOY06011106 " + ex.Message, ex)
         Finally
+            If dr12 IsNot Nothing Then dr12.Dispose()
             If dr11 IsNot Nothing Then
                 dr11.Dispose()
             End If

@@ -206,6 +206,7 @@ Partial Public Class FPDCLASSjH30
             ' Prefixes the method name and keeps the original as the inner exception.
             Throw New Exception("DJOY06011109 " & ex.Message, ex)
         Finally
+            If dbReader2 IsNot Nothing Then dbReader2.Dispose()
             ' Runs on both success and failure, so the main reader is released even when a row
             ' fails to format.
             If Not dbReader Is Nothing Then

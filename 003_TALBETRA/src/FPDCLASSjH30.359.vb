@@ -202,6 +202,7 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             Throw New Exception("DJOY06011110 " & ex.Message, ex)
         Finally
+            If subDr IsNot Nothing Then subDr.Dispose()
             If Not wkDr Is Nothing Then
                 wkDr.Dispose()
             End If

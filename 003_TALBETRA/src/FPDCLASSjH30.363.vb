@@ -121,11 +121,12 @@ Partial Public Class FPDCLASSjH30
                     ' Uses the same DIV filter as the main query.
                     SqlState2 = SqlState2 & " AND t1.DIV=00"
 
+                    If READER2 IsNot Nothing Then READER2.Dispose()
                     READER2 = dbj.ExecuteSql2(SqlState2)
                     ' Only element 0 is used. If JISY07012 has no matching row, or J2191 is NULL,
-                    ' syaSetai(0) stays Nothing. The conversion for the household count field then
-                    ' throws, and the whole call ends through the Catch.
+                    ' syaSetai(0) stays "0", and the household count field is written as zero.
                     Dim syaSetai(1) As String
+                    syaSetai(0) = "0"
                     If READER2.HasRows = True AndAlso READER2.Read = True AndAlso
                         IsDBNull(READER2.Item("t1_J2191")) = False Then
                         syaSetai(0) = READER2.Item("t1_J2191")
@@ -259,6 +260,7 @@ Partial Public Class FPDCLASSjH30
             ' Prefixes the method name and keeps the original exception as InnerException.
             Throw New Exception("DJOY060112 " & ex.Message, ex)
         Finally
+            If READER2 IsNot Nothing Then READER2.Dispose()
             If READER1 IsNot Nothing Then
                 READER1.Dispose()
             End If

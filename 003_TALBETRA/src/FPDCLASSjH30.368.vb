@@ -182,6 +182,7 @@ Partial Public Class FPDCLASSjH30
 				' inner.
 				Throw New Exception("DJOY060121 " & ex.Message, ex)
 			Finally
+				If Rs1 IsNot Nothing Then Rs1.Dispose()
 				If Not Rs Is Nothing Then
 					Rs.Dispose()
 				End If

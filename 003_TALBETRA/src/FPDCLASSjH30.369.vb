@@ -104,8 +104,10 @@ Partial Public Class FPDCLASSjH30
                     wsSQL2 = wsSQL2 & " AND t1.HCD=" & cn("tb1_HCD")
                     wsSQL2 = wsSQL2 & " AND t1.DIV=" & gDIV
 
+                    If RS1 IsNot Nothing Then RS1.Dispose()
                     RS1 = dbj.ExecuteSql2(wsSQL2)
                     Dim wsLEC(1) As String
+                    wsLEC(0) = "0"
                     If RS1.HasRows = True AndAlso RS1.Read() = True Then
                         If IsDBNull(RS1("t1_J2191")) = False Then wsLEC(0) = RS1("t1_J2191")
                     End If
@@ -213,6 +215,7 @@ Partial Public Class FPDCLASSjH30
             ' inner exception.
             Throw New Exception("DJOY0601211 " & ex.Message, ex)
         Finally
+            If RS1 IsNot Nothing Then RS1.Dispose()
             ' The reader is disposed on both the success and the exception path.
             If Not cn Is Nothing Then
                 cn.Dispose()

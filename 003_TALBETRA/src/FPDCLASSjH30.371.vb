@@ -88,8 +88,10 @@ Partial Public Class FPDCLASSjH30
                                           " AND t1.HCD=" & SqlNumber2(Jdr.Item("tb1_HCD").ToString())
                     strSQLx2 = strSQLx2 & " AND t1.DIV=" & gDIV
 
+                    If Jdr2 IsNot Nothing Then Jdr2.Dispose()
                     Jdr2 = dbj.ExecuteSql2(strSQLx2)
                     Dim datC(1) As String
+                    datC(0) = "0"
                     '基本情報データ取得
                     If Jdr2.HasRows Then
                         ' Only the first matching row is used. Any further rows are ignored.
@@ -159,6 +161,7 @@ Partial Public Class FPDCLASSjH30
             ' as the inner exception.
             Throw New Exception("DJOY0601213 " + ex.Message, ex)
         Finally
+            If Jdr2 IsNot Nothing Then Jdr2.Dispose()
             If Not Jdr Is Nothing Then
                 Jdr.Dispose()
             End If

@@ -95,6 +95,7 @@ Partial Public Class FPDCLASSjH30
                             & "t1.HCD=" & RS("tb1_HCD")
                     SQL2 = SQL2 & " AND t1.DIV=" & gDIV
 
+                    If RS2 IsNot Nothing Then RS2.Dispose()
                     RS2 = dbj.ExecuteSql2(SQL2)
 
                     'JISY07012の取得結果をＪＳＯＮファイル出力用の配列に格納 
@@ -195,6 +196,7 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             Throw New Exception("DJOY0601215 " & ex.Message, ex)
         Finally
+            If RS2 IsNot Nothing Then RS2.Dispose()
             If RS IsNot Nothing Then
                 RS.Dispose()
             End If

@@ -126,6 +126,7 @@ Partial Public Class FPDCLASSjH30
                     ' depends on the thread culture.
                     SqlStr1 &= " WHERE  t1.NENDO='" & w_Date0.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & re0("tb1_TCD") & " AND t1.HCD=" & re0("tb1_HCD")
                     SqlStr1 &= " AND t1.DIV=00"
+                    If re1 IsNot Nothing Then re1.Dispose()
                     re1 = dbj.ExecuteSql2(SqlStr1)
                     ' Declared inside the loop so a record with no J1191 never inherits the
                     ' previous record's value.
@@ -234,6 +235,7 @@ Partial Public Class FPDCLASSjH30
             ' failing step can be traced.
             Throw New Exception("DJOY060211 " & ex.Message, ex)
         Finally
+            If re1 IsNot Nothing Then re1.Dispose()
             If re0 IsNot Nothing Then
                 re0.Dispose()
             End If

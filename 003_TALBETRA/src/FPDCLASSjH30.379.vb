@@ -94,8 +94,10 @@ Partial Public Class FPDCLASSjH30
                     Yobi += (" WHERE  t1.NENDO='" & WK.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & myReader("tb1_TCD") & " AND t1.HCD=" & myReader("tb1_HCD"))
                     Yobi += " AND t1.DIV=00"
 
+                    If myReader1 IsNot Nothing Then myReader1.Dispose()
                     myReader1 = dbj.ExecuteSql2(Yobi)
                     Dim JISY02(1) As String
+                    JISY02(0) = "0"
                     If myReader1.HasRows AndAlso myReader1.Read() Then
                         If Not IsDBNull(myReader1("t1_J2191")) Then
                             JISY02(0) = CStr(myReader1("t1_J2191"))
@@ -230,6 +232,7 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             Throw New Exception("DJOY060212 " + ex.Message, ex)
         Finally
+            If myReader1 IsNot Nothing Then myReader1.Dispose()
             If myReader Is Nothing = False Then
                 myReader.Dispose()
             End If

@@ -127,6 +127,7 @@ Partial Public Class FPDCLASSjH30
             ' Keeps the inner exception and prefixes the method name.
             Throw New Exception("DJOY060215 " & ex.Message, ex)
         Finally
+            If st IsNot Nothing Then st.Dispose()
             ' Deletes the file when there were no records.
             If OUTCNT = -1 And File.Exists(gPATH) = True Then
 

@@ -115,10 +115,12 @@ Partial Public Class FPDCLASSjH30
                     ' in JISY07022 for this region and insurer.
                     strSQLA = strSQLA & " WHERE  t1.NENDO='" & NENDO.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & dr1("tb1_TCD") & " AND t1.HCD=" & dr1("tb1_HCD")
                     strSQLA = strSQLA & " AND t1.DIV=01"
+                    If dr2 IsNot Nothing Then dr2.Dispose()
                     dr2 = dbj.ExecuteSql2(strSQLA)
                     Dim jkensu(1) As String
+                    jkensu(0) = "0"
                     ' Only the first matching row is used. When there is no row or the value is
-                    ' null, jkensu(0) stays Nothing.
+                    ' null, jkensu(0) stays "0".
                     If dr2.HasRows = True AndAlso dr2.Read() Then
                         If IsDBNull(dr2("t1_J2191")) = False Then
                             jkensu(0) = dr2("t1_J2191")
@@ -205,6 +207,7 @@ Partial Public Class FPDCLASSjH30
             ' exception.
             Throw New Exception("DJOY060221 " & ex.Message, ex)
         Finally
+            If dr2 IsNot Nothing Then dr2.Dispose()
             ' This closes the main reader even when a row fails to convert partway.
             If dr1 IsNot Nothing Then
                 dr1.Dispose()

@@ -112,6 +112,7 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             Throw New Exception("DJOY060223 " & ex.Message, ex)
         Finally
+            If sw1 IsNot Nothing Then sw1.Dispose()
             ' The writer has already created the file, so it is removed when there are no records.
             If OUTCNT = -1 And IO.File.Exists(gPATH) Then
                 IO.File.Delete(gPATH)

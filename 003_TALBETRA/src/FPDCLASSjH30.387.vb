@@ -62,6 +62,7 @@ Partial Public Class FPDCLASSjH30
                     ' in JISY07032.
                     sWHERE &= " WHERE " & " t1.NENDO='" & WK_NEDNODO.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & sdr("tb1_TCD") & " AND t1.HCD=" & sdr("tb1_HCD")
                     sWHERE &= " AND t1.DIV=00"
+                    If sdr2 IsNot Nothing Then sdr2.Dispose()
                     sdr2 = dbj.ExecuteSql2(sWHERE)
                     Dim WK_J2191 As String() = New String(1) {}
                     ' WK_J2191(0) stays Nothing when there is no row or the value is NULL.
@@ -106,6 +107,7 @@ Partial Public Class FPDCLASSjH30
             ' True.
             Throw New Exception("DJOY060313 " & ex.Message, ex)
         Finally
+            If sdr2 IsNot Nothing Then sdr2.Dispose()
             If sdr IsNot Nothing Then
                 sdr.Dispose()
             End If

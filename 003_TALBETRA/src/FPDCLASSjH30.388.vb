@@ -128,6 +128,7 @@ Partial Public Class FPDCLASSjH30
                             " AND t1.TCD=" & dr("tb1_TCD") & _
                             " AND t1.HCD=" & dr("tb1_HCD")
                     SQL2 += " AND t1.DIV=00"
+                    If dr2 IsNot Nothing Then dr2.Dispose()
                     dr2 = dbj.ExecuteSql2(SQL2)
                     Dim dr2Value(10) As String : For I As Integer = 0 To dr2Value.Length - 1 : dr2Value(I) = "0" : Next
                     If dr2.HasRows = True Then
@@ -516,6 +517,7 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             Throw New Exception("DJOY060314 " & ex.Message, ex)
         Finally
+            If dr2 IsNot Nothing Then dr2.Dispose()
             If dr IsNot Nothing Then
                 dr.Dispose()
             End If

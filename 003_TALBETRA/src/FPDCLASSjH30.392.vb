@@ -139,10 +139,12 @@ Partial Public Class FPDCLASSjH30     '２０２１．０１　チェック
                                   " AND t1.HCD=" & reader.Item("tb1_HCD")
                     sqls = sqls + " AND t1.DIV=01"
 
+                    If readers IsNot Nothing Then readers.Dispose()
                     readers = dbj.ExecuteSql2(sqls)
 
-                    ' o(0) stays Nothing when JISY07032 has no matching row or the column is NULL.
+                    ' o(0) stays "0" when JISY07032 has no matching row or the column is NULL.
                     Dim o(1) As String
+                    o(0) = "0"
 
                     If readers.HasRows = True AndAlso readers.Read() Then
                         If Not IsDBNull(readers.Item("t1_J2191")) Then
@@ -265,6 +267,7 @@ Partial Public Class FPDCLASSjH30     '２０２１．０１　チェック
             ' inner exception.
             Throw New Exception("DJOY060322 " & ex.Message, ex)
         Finally
+            If readers IsNot Nothing Then readers.Dispose()
             ' Runs on success and on failure, so the outer reader is released either way.
             If reader IsNot Nothing Then reader.Dispose()
         End Try

@@ -104,6 +104,7 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             Throw New Exception("DJOY060325" & " " & ex.Message, ex)
         Finally
+            If sw1 IsNot Nothing Then sw1.Dispose()
             ' Finally also runs after an exception. When OUTCNT is -1 no rows were written, so the
             ' empty file just created is removed.
             If OUTCNT = -1 And System.IO.File.Exists(gPATH) = True Then

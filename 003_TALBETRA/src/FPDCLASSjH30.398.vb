@@ -1288,6 +1288,7 @@ Partial Public Class FPDCLASSjH30
             ' exception.
             Throw New Exception("DJOY07011 " & ex.Message, ex)
         Finally
+            If outf IsNot Nothing Then outf.Dispose()
             ' This runs on success and on failure alike. With zero rows written, the file the
             ' StreamWriter created is removed, so an empty selection leaves no file behind.
             ' Otherwise OUTCNT is added to JISCNT. That also happens when an exception stops the

@@ -223,6 +223,7 @@ Partial Public Class FPDCLASSjH30
                         & " AND " _
                         & "t6.DIV=06+1"
 
+                    If drj IsNot Nothing Then drj.Dispose()
                     drj = dbj.ExecuteSql2(w_SQL)
 
                     ' Slot layout is (DIV − 2) × 10 + column position, with J0001 at position 0
@@ -440,6 +441,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' The JISY08KF712 lookup uses the same NENDO, TCD, HCD and KBN key as the join
                     ' above. When it has no row or J0151 is null, JB712(0) stays Nothing.
+                    If drj IsNot Nothing Then drj.Dispose()
                     drj = dbj.ExecuteSql2(w_SQL)
 
                     Dim JB712(1) As String
@@ -659,6 +661,7 @@ Partial Public Class FPDCLASSjH30
             ' already written to JISYFDW and the current OUTCNT are left as they were.
             Throw New Exception("DJOY070111F01 " & ex.Message, ex)
         Finally
+            If drj IsNot Nothing Then drj.Dispose()
             ' Disposes the main reader on both the normal and the rethrow path.
             If dr IsNot Nothing Then
                 dr.Dispose()

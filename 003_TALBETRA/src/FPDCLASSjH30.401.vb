@@ -193,6 +193,7 @@ Partial Public Class FPDCLASSjH30
                                            " AND t5.DIV=05+8" & _
                                            " AND t6.DIV=06+8"
 
+                        If mySSDataReader IsNot Nothing Then mySSDataReader.Dispose()
                         mySSDataReader = dbj.ExecuteSql2(Wstr11)
 
                         ' This array is declared inside the loop, so each main row starts with
@@ -479,6 +480,7 @@ Partial Public Class FPDCLASSjH30
             ' InnerException, so callers get one exception type whatever failed.
             Throw New Exception("DJOY070111F02 " & ex.Message, ex)
         Finally
+            If mySSDataReader IsNot Nothing Then mySSDataReader.Dispose()
             '後始末
             If myReader IsNot Nothing Then
                 myReader.Dispose()

@@ -212,6 +212,7 @@ Partial Public Class FPDCLASSjH30
                                   & " AND t14.DIV=14" _
                                   & " AND t15.DIV=15"
 
+                    If Jcmd2 IsNot Nothing Then Jcmd2.Dispose()
                     Jcmd2 = dbj.ExecuteSql2(JSQL2)
                     ' VB gives the upper bound, so this holds 16 slots. Only 0 to 14 are filled,
                     ' and i6(n) holds the J0161 of DIV n+1.
@@ -249,6 +250,7 @@ Partial Public Class FPDCLASSjH30
                                   & " AND t1.HCD=" & Jcmd("tb1_HCD") _
                                   & " AND t1.KBN   = '" & Jcmd("tb1_KBN") & "'"
 
+                    If Jcmd2 IsNot Nothing Then Jcmd2.Dispose()
                     Jcmd2 = dbj.ExecuteSql2(JSQL2)
                     Dim i7(9) As String
                     For k As Integer = 0 To 8
@@ -376,7 +378,8 @@ Partial Public Class FPDCLASSjH30
             ' the inner exception.
             Throw New Exception("DJOY070111F03 " & ex.Message, ex)
         Finally
-            ' Only the header reader is disposed here.
+            If Jcmd2 IsNot Nothing Then Jcmd2.Dispose()
+            ' The readers are disposed here.
             If Jcmd IsNot Nothing Then
                 Jcmd.Dispose()
             End If

@@ -103,6 +103,7 @@ Partial Public Class FPDCLASSjH30
                     ' DIV values are written as sums. 01+16 is 17 and 06+16 is 22, so t1 to t6
                     ' read DIV 17 to 22 in turn. The outer row is DIV 16.
                     strSql2 += " AND t1.DIV=01+16 AND t2.DIV=02+16 AND t3.DIV=03+16 AND t4.DIV=04+16 AND t5.DIV=05+16 AND t6.DIV=06+16"
+                    If OdrSql2 IsNot Nothing Then OdrSql2.Dispose()
                     OdrSql2 = dbj.ExecuteSql2(strSql2)
 
                     ' Declared with upper bound 60, giving 61 slots, 0 to 60. Slots 0 to 59 are
@@ -418,6 +419,7 @@ Partial Public Class FPDCLASSjH30
             ' InnerException, so callers see where the failure came from.
             Throw New Exception("DJOY070111F04 " & ex.Message, ex)
         Finally
+            If OdrSql2 IsNot Nothing Then OdrSql2.Dispose()
 
             ' Runs whether the loop ended normally or an exception was rethrown.
             If OdrSql IsNot Nothing Then

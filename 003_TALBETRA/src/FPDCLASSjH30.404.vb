@@ -141,6 +141,7 @@ Partial Public Class FPDCLASSjH30
                     ' the column order J0001, J0011…J0019. For example, t3_J0013 lands in slot 23.
                     strsql2 = strsql2 & " AND t1.DIV=01+23 AND t2.DIV=02+23 AND t3.DIV=03+23 AND t4.DIV=04+23 AND t5.DIV=05+23 AND t6.DIV=06+23"
 
+                    If dbReader2 IsNot Nothing Then dbReader2.Dispose()
                     dbReader2 = dbj.ExecuteSql2(strsql2)
 
                     '2ﾚｺｰﾄﾞ以上取得できる？
@@ -431,6 +432,7 @@ Partial Public Class FPDCLASSjH30
             ' the inner exception.
             Throw New Exception("DJOY070111F05 " + ex.Message, ex)
         Finally
+            If dbReader2 IsNot Nothing Then dbReader2.Dispose()
             ' The outer reader is disposed on both success and failure.
             If dbReader IsNot Nothing Then
                 dbReader.Dispose()

@@ -247,6 +247,7 @@ Partial Public Class FPDCLASSjH30
                     strSQL1 = strSQL1 & " WHERE " _
                        & " t1.NENDO='" & gNENDO1.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & rs("tb1_TCD") & " AND t1.HCD=" & rs("tb1_HCD") & " AND t1.KBN   = '" & Replace(CStr(rs("tb1_KBN")), "'", "''") & "'"
 
+                    If rs1 IsNot Nothing Then rs1.Dispose()
                     rs1 = CType(dbj.ExecuteSql2(strSQL1), OdbcDataReader)
 
                     '該当データ無し
@@ -412,6 +413,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY070111F06 " + ex.Message, ex)
 
         Finally
+            If rs1 IsNot Nothing Then rs1.Dispose()
 
             '後処理
             If (rs Is Nothing) = False Then

@@ -132,6 +132,7 @@ Partial Public Class FPDCLASSjH30
                     ' 31), at DIV 32 to 37. For example, t3 has DIV = 03+31 = 34. All six rows
                     ' must exist for the join to return anything.
                     stRecSql = stRecSql & " AND t1.DIV=01+31 AND t2.DIV=02+31 AND t3.DIV=03+31 AND t4.DIV=04+31 AND t5.DIV=05+31 AND t6.DIV=06+31"
+                    If rs2 IsNot Nothing Then rs2.Dispose()
                     rs2 = dbj.ExecuteSql2(stRecSql)
 
                     '項目（各月の項目分）の初期化　'L.133-199
@@ -372,7 +373,8 @@ Partial Public Class FPDCLASSjH30
             ' InnerException.
             Throw New Exception("DJOY070111F07 " & ex.Message, ex)
         Finally
-            ' Only rs1 is disposed here.
+            If rs2 IsNot Nothing Then rs2.Dispose()
+            ' The readers are disposed here.
             If rs1 IsNot Nothing Then
                 rs1.Dispose()
             End If

@@ -111,6 +111,7 @@ Partial Public Class FPDCLASSjH30
                              & " AND t1.HCD=" & cn1("tb1_HCD") _
                              & " AND t1.KBN   = '" & Replace(cn1("tb1_KBN").ToString, "'", "''") & "'"
 
+                    If cn2 IsNot Nothing Then cn2.Dispose()
                     cn2 = dbj.ExecuteSql2(実行SQL2)
 
                     ' Slots 0 to 6 hold J3501 to J3509 in select order. A slot keeps "0" when
@@ -247,6 +248,7 @@ Partial Public Class FPDCLASSjH30
             ' the method name.
             Throw New Exception("DJOY070111F09 " & ex.Message, ex)
         Finally
+            If cn2 IsNot Nothing Then cn2.Dispose()
             If cn1 IsNot Nothing Then
                 cn1.Dispose()
             End If

@@ -116,6 +116,7 @@ Partial Public Class FPDCLASSjH30
                     SQL2 = SQL2 & " AND t1.DIV=01+46 AND t2.DIV=02+46 AND t3.DIV=03+46 AND t4.DIV=04+46 AND t5.DIV=05+46 AND t6.DIV=06+46"
 
 
+                    If readDr2 IsNot Nothing Then readDr2.Dispose()
                     readDr2 = dbj.ExecuteSql2(SQL2)   'SQLの実行
 
                     ' wN holds the values of tN, which is DIV 46+N, and is written to group N+1.
@@ -541,6 +542,7 @@ Partial Public Class FPDCLASSjH30
             ' InnerException.
             Throw New Exception("DJOY070111F10 " & e.Message, e)
         Finally
+            If readDr2 IsNot Nothing Then readDr2.Dispose()
             ' This runs on success and on failure alike, so the outer reader is disposed either
             ' way.
             If readDr IsNot Nothing Then readDr.Dispose()

@@ -162,6 +162,7 @@ Partial Public Class FPDCLASSjH30
                     strSQL1 = strSQL1 & " AND t1.DIV=01+53 AND t2.DIV=02+53 AND t3.DIV=03+53 AND t4.DIV=04+53 AND t5.DIV=05+53 AND t6.DIV=06+53"
 
 
+                    If OdrData1 IsNot Nothing Then OdrData1.Dispose()
                     OdrData1 = dbj.ExecuteSql2(strSQL1)
 
                     ' There are nine values per breakdown row, at index 9*(n-1)+k for alias tn and
@@ -646,6 +647,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY070111F11 " & ex.Message, ex)
 
         Finally
+            If OdrData1 IsNot Nothing Then OdrData1.Dispose()
             '後処理
             If OdrData IsNot Nothing Then
                 ' Runs on success and on failure, so the outer reader is released even when a

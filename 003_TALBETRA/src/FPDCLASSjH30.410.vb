@@ -110,6 +110,7 @@ Partial Public Class FPDCLASSjH30
                                         " AND " & "t1.KBN   = '" & Replace(CStr(rsj("tb1_KBN")), "'", "''") & "'"
 
                     'テーブルJISY08KF712表の読み込み
+                    If rs3 IsNot Nothing Then rs3.Dispose()
                     rs3 = dbj.ExecuteSql2(strSQL3)
 
                     Dim wTBLF() As String
@@ -203,6 +204,7 @@ Partial Public Class FPDCLASSjH30
             ' Prefixes the method name and keeps the original as the inner exception.
             Throw New Exception("DJOY070111F12 " & ex.Message, ex)
         Finally
+            If rs3 IsNot Nothing Then rs3.Dispose()
             If rsj IsNot Nothing Then
                 rsj.Dispose()
             End If

@@ -980,6 +980,7 @@ Partial Public Class FPDCLASSjH30
             ' Failures reach the caller as exceptions, never as a False result.
             Throw New Exception("DJOY070112 " & ex.Message, ex)
         Finally
+            If Fileout IsNot Nothing Then Fileout.Dispose()
             ' This runs on success and failure alike. With no row written, the file is removed, so
             ' an empty year range or an insurer filtered out by the query leaves no file.
             ' Otherwise the row count is added to JISCNT. JISCNT is never reset in this method, so

@@ -269,6 +269,7 @@ Partial Public Class FPDCLASSjH30
 
 
                     ' The same reader variable is reused for the JISY08KF712 query below.
+                    If dtrTBL IsNot Nothing Then dtrTBL.Dispose()
                     dtrTBL = dbj.ExecuteSql2(strSQLX)
 
                     ' The slot index is (alias number − 1) × 10 + column offset. J0001 has offset
@@ -366,6 +367,7 @@ Partial Public Class FPDCLASSjH30
                            & "t1.KBN   = '" & QuoteSqlLiteral(Convert.ToString(dtrRec.Item("tb1_KBN"))) & "'"
 
 
+                    If dtrTBL IsNot Nothing Then dtrTBL.Dispose()
                     dtrTBL = dbj.ExecuteSql2(strSQLX)
 
                     ' There are two slots, but only slot 0 is used. A NULL column or a missing row
@@ -661,8 +663,9 @@ Partial Public Class FPDCLASSjH30
             ' not wrapped.
             Throw New Exception("DJOY070112F01 " + ex.Message, ex)
         Finally
+            If dtrTBL IsNot Nothing Then dtrTBL.Dispose()
 
-            ' Only the outer reader is disposed here.
+            ' The readers are disposed here.
             If dtrRec IsNot Nothing Then
                 dtrRec.Dispose()
             End If

@@ -111,6 +111,7 @@ Partial Public Class FPDCLASSjH30
                     ' fixes which slot group each table fills below.
                     SqlSelect2 = SqlSelect2 & " AND t1.DIV=01+8 AND t2.DIV=02+8 AND t3.DIV=03+8 AND t4.DIV=04+8 AND t5.DIV=05+8 AND t6.DIV=06+8"
 
+                    If GetDF_TBL IsNot Nothing Then GetDF_TBL.Dispose()
                     GetDF_TBL = dbj.ExecuteSql2(SqlSelect2)
 
                     ' Slot index is (table number - 1) * 10 plus the column's position in J0001,
@@ -556,6 +557,7 @@ Partial Public Class FPDCLASSjH30
             ' the inner exception.
             Throw New Exception("DJOY070112F02 " + ex.Message, ex)
         Finally
+            If GetDF_TBL IsNot Nothing Then GetDF_TBL.Dispose()
             ' The outer reader is disposed after both normal completion and failure.
             If HIHO_TBL IsNot Nothing Then HIHO_TBL.Dispose()
         End Try

@@ -91,6 +91,7 @@ Partial Public Class FPDCLASSjH30
                              & " AND t1.HCD=" & HCD _
                              & " AND t1.KBN   = '" & i1KBN & "'"
 
+                    If dc2 IsNot Nothing Then dc2.Dispose()
                     dc2 = dbj.ExecuteSql2(SQL1)
                     '高額介護サービス費(高額医療合算介護サービス費を除く)支給額等  上１ケタ 上７ケタ
                     Dim a0j(9) As String
@@ -191,7 +192,8 @@ Partial Public Class FPDCLASSjH30
             ' The original exception is kept as the inner exception.
             Throw New Exception("DJOY070112F03 " & ex.Message, ex)
         Finally
-            ' Only the outer reader is disposed here.
+            If dc2 IsNot Nothing Then dc2.Dispose()
+            ' The readers are disposed here.
             If dc1 IsNot Nothing Then
                 dc1.Dispose()
             End If

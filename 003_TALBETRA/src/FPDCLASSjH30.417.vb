@@ -149,6 +149,7 @@ Partial Public Class FPDCLASSjH30
                     ' category. If any one is missing, the query returns no row.
                     SQL2 += " AND t1.DIV=01+16 AND t2.DIV=02+16 AND t3.DIV=03+16 AND t4.DIV=04+16 AND t5.DIV=05+16 AND t6.DIV=06+16"
 
+                    If cmd2 IsNot Nothing Then cmd2.Dispose()
                     cmd2 = dbj.ExecuteSql2(SQL2)
 
                     '合計値保持用変数
@@ -547,6 +548,7 @@ Partial Public Class FPDCLASSjH30
             ' the inner exception.
             Throw New Exception("DJOY070112F04 " & ex.Message, ex)
         Finally
+            If cmd2 IsNot Nothing Then cmd2.Dispose()
             ' This runs on both success and failure, so the base reader is released even when a
             ' row fails to format.
             If cmd IsNot Nothing Then cmd.Dispose()

@@ -115,6 +115,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' This second query runs once for every outer row, so a range of several years
                     ' across many insurers issues one query per insurer-year.
+                    If dbREADtr2 IsNot Nothing Then dbREADtr2.Dispose()
                     dbREADtr2 = dbj.ExecuteSql2(SQL2)
                     ' T(60) has slots 0 to 60, and only 0 to 59 are filled. Table tN fills the
                     ' block of ten from 10*(N-1): slot 0 of the block is J0001 and slots 1 to 9
@@ -494,6 +495,7 @@ Partial Public Class FPDCLASSjH30
             ' as the inner exception.
             Throw New Exception("DJOY070112F05 " & ex.Message, ex)
         Finally
+            If dbREADtr2 IsNot Nothing Then dbREADtr2.Dispose()
             ' The outer reader is released whether the loop finished or was stopped by an
             ' exception.
             If dbREADtr1 IsNot Nothing Then

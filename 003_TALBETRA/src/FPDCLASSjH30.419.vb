@@ -72,6 +72,7 @@ Partial Public Class FPDCLASSjH30
                     ' current summary row. The year is matched as yyyy/MM/dd text.
                     strSQL2 = strSQL2 & " WHERE  t1.NENDO='" & 指定年月度.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & myReader1("tb1_TCD") & " AND t1.HCD=" & myReader1("tb1_HCD") & " AND t1.KBN   = '" & myReader1("tb1_KBN") & "'"
 
+                    If myReader2 IsNot Nothing Then myReader2.Dispose()
                     myReader2 = CType(dbj.ExecuteSql2(strSQL2), System.Data.Odbc.OdbcDataReader)
 
                     ' Only slots 1 to 8 are used. J2507 is not selected, so slot 7 holds J2508 and
@@ -220,6 +221,7 @@ Partial Public Class FPDCLASSjH30
             ' inner exception.
             Throw New Exception("DJOY070112F06 " & ex.Message, ex)
         Finally
+            If myReader2 IsNot Nothing Then myReader2.Dispose()
             If Not myReader1 Is Nothing Then
                 myReader1.Dispose()
             End If

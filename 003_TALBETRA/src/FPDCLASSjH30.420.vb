@@ -133,6 +133,7 @@ Partial Public Class FPDCLASSjH30
                     ' key missing any one of DIV 32 to 37 yields no row at all.
                     Sql2 = Sql2 & " AND t1.DIV=01+31 AND t2.DIV=02+31 AND t3.DIV=03+31 AND t4.DIV=04+31 AND t5.DIV=05+31 AND t6.DIV=06+31"
 
+                    If dtlFPALDT IsNot Nothing Then dtlFPALDT.Dispose()
                     dtlFPALDT = dbj.ExecuteSql2(Sql2)
 
                     ' s_1 is re-created for every outer row so no figure carries over from the
@@ -600,6 +601,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY070112F07 " & ex.Message, ex)
 
         Finally
+            If dtlFPALDT IsNot Nothing Then dtlFPALDT.Dispose()
 
             ' The outer reader is disposed whether the loop ended normally or failed.
             If dtFPAL10 IsNot Nothing Then dtFPAL10.Dispose()

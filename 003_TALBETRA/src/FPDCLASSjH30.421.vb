@@ -171,6 +171,7 @@ Partial Public Class FPDCLASSjH30
 
 
                     '***** SQLの実行 *****
+                    If dr2 IsNot Nothing Then dr2.Dispose()
                     dr2 = dbj.ExecuteSql2(strSQl1)
 
                     ' CMA(54) holds 55 slots, and 0 to 53 are used. Each division gets nine in
@@ -529,6 +530,7 @@ Partial Public Class FPDCLASSjH30
             ' stack trace is not lost.
             Throw New Exception("DJOY070112F08 " & ex.Message, ex)
         Finally
+            If dr2 IsNot Nothing Then dr2.Dispose()
             If dr1 IsNot Nothing Then
                 ' Closes the outer reader even when an exception leaves the loop early.
                 dr1.Dispose()

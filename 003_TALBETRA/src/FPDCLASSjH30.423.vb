@@ -108,8 +108,12 @@ Partial Public Class FPDCLASSjH30
                                                          " AND t6.DIV=06+46"
 
                     'SQL文の実行
+                    If SubCn IsNot Nothing Then SubCn.Dispose()
                     SubCn = dbj.ExecuteSql2(strSQL1)
                     Dim WS(54) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        WS(k) = "0"
+                    Next
                     If SubCn.HasRows Then
                         SubCn.Read()
                         If IsDBNull(SubCn.Item("t1_J0001")) = False Then
@@ -434,6 +438,7 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             Throw New Exception("DJOY070112F10 " & ex.Message, ex)
         Finally
+            If SubCn IsNot Nothing Then SubCn.Dispose()
             If Cn IsNot Nothing Then Cn.Dispose()
         End Try
         DJOY070112F10 = True

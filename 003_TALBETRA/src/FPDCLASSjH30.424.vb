@@ -93,6 +93,7 @@ Partial Public Class FPDCLASSjH30
                     sORDERBY = sORDERBY & " AND t1.DIV=01+53 AND t2.DIV=02+53 AND t3.DIV=03+53 AND t4.DIV=04+53 AND t5.DIV=05+53 AND t6.DIV=06+53"
                     ' This query runs once per outer row, so the query count grows with the number
                     ' of years times the number of insurers.
+                    If RS12 IsNot Nothing Then RS12.Dispose()
                     RS12 = dbj.ExecuteSql2(sORDERBY)
 
                     Dim t20101 As String()
@@ -436,6 +437,7 @@ Partial Public Class FPDCLASSjH30
             ' InnerException.
             Throw New Exception("DJOY070112F11 " & ex.Message, ex)
         Finally
+            If RS12 IsNot Nothing Then RS12.Dispose()
             ' RS11 is disposed on both success and failure.
             If Not RS11 Is Nothing Then
                 RS11.Dispose()

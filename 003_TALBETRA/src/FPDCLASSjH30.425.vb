@@ -95,10 +95,14 @@ Partial Public Class FPDCLASSjH30
                     SQLstr1 = SQLstr1 + " WHERE  t1.NENDO='" + ﾈﾝﾄﾞ.ToString("yyyy/MM/dd") + "' AND t1.TCD=" & JRD("tb1_TCD") & _
                                           " AND t1.HCD=" & JRD("tb1_HCD") & _
                                           " AND t1.KBN   = '" & Replace(JRD("tb1_KBN").ToString, "'", "''") & "'"
+                    If JRD1 IsNot Nothing Then JRD1.Dispose()
                     JRD1 = dbj.ExecuteSql2(SQLstr1) '423
-                    ' This has eight slots and only 0–6 are used. A slot stays Nothing when no
+                    ' This has eight slots and only 0–6 are used. A slot keeps its start value when no
                     ' matching row exists or the column is DBNull.
                     Dim s2023521(7) As String
+                    For k As Integer = 0 To 6
+                        s2023521(k) = "0"
+                    Next
                     ' Only the first matching row is read.
                     If JRD1.Read Then '424
                         If IsDBNull(JRD1("t1_J4501")) = False Then s2023521(0) = JRD1("t1_J4501") '426 506正
@@ -171,6 +175,7 @@ Partial Public Class FPDCLASSjH30
             ' prefixed to its message.
             Throw New Exception("DJOY070112F12 " + ex.Message, ex)
         Finally
+            If JRD1 IsNot Nothing Then JRD1.Dispose()
             If JRD IsNot Nothing Then
                 JRD.Dispose()
             End If

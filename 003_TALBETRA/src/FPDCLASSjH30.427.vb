@@ -96,6 +96,7 @@ Partial Public Class FPDCLASSjH30
                     ' 01+1 through 06+1 evaluate to DIV 2 through 7, so t1 is DIV 2 and t6 is DIV
                     ' 7. DIV 1 is the row already read through READ1.
                     sSQL = sSQL & " AND t1.DIV=01+1 AND t2.DIV=02+1 AND t3.DIV=03+1 AND t4.DIV=04+1 AND t5.DIV=05+1 AND t6.DIV=06+1"
+                    If READ2 IsNot Nothing Then READ2.Dispose()
                     READ2 = dbj.ExecuteSql2(sSQL)
                     ' Index = (alias number - 1) * 10 + column position, with J0001 at 0 and J0011
                     ' to J0019 at 1 to 9. For example, t3_J0014 lands at 24. Bound 60 gives 61
@@ -172,6 +173,7 @@ Partial Public Class FPDCLASSjH30
                     sSQL = sSQL & " FROM JISY08F122 As t1"
                     sSQL = sSQL & " WHERE " _
                         & " t1.NENDO='" & w対象年度.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & READ1("tb1_TCD") & " AND t1.HCD=" & READ1("tb1_HCD")
+                    If READ2 IsNot Nothing Then READ2.Dispose()
                     READ2 = dbj.ExecuteSql2(sSQL)
                     ' w違反拒否(0) keeps "0" when JISY08F122 has no row or J0151 is NULL.
                     Dim w違反拒否(1) As String
@@ -363,6 +365,7 @@ Partial Public Class FPDCLASSjH30
             ' InnerException.
             Throw New Exception("DJOY07011F01 " & ex.Message, ex)
         Finally
+            If READ2 IsNot Nothing Then READ2.Dispose()
             ' READ1 is disposed even when a row fails partway through.
             If READ1 IsNot Nothing Then READ1.Dispose()
         End Try

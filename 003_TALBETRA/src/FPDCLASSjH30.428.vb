@@ -68,8 +68,9 @@ Partial Public Class FPDCLASSjH30
                     ' The six aliases take divisions 9 through 14 (01+8 … 06+8) of the same year,
                     ' prefecture and insurer. Because this is an inner join, a year missing any
                     ' one of those six rows yields no detail row at all, and every slot of values
-                    ' stays Nothing.
+                    ' keeps its start value.
                     sql2 &= " AND t1.DIV=01+8 AND t2.DIV=02+8 AND t3.DIV=03+8 AND t4.DIV=04+8 AND t5.DIV=05+8 AND t6.DIV=06+8"
+                    If detailReader IsNot Nothing Then detailReader.Dispose()
                     detailReader = dbj.ExecuteSql2(sql2)
 
                     ' values(60) has 61 slots, but only 0 to 59 are filled. Each division takes
@@ -329,6 +330,7 @@ Partial Public Class FPDCLASSjH30
             ' inner exception, so callers can still see the root cause.
             Throw New Exception("DJOY07011F02 " & ex.Message, ex)
         Finally
+            If detailReader IsNot Nothing Then detailReader.Dispose()
             ' The main reader is disposed on both the normal path and the error path.
             If reader IsNot Nothing Then
                 reader.Dispose()

@@ -127,6 +127,7 @@ Partial Public Class FPDCLASSjH30
                     ' that order, and the groups C07 to C12 below follow the same order.
                     sql2 = sql2 & " AND t1.DIV=01+16 AND t2.DIV=02+16 AND t3.DIV=03+16 AND t4.DIV=04+16 AND t5.DIV=05+16 AND t6.DIV=06+16"
 
+                    If R2 IsNot Nothing Then R2.Dispose()
                     R2 = dbj.ExecuteSql2(sql2)
                     ' Group k, counting from 0, fills Ar(k*10) with J0001 and Ar(k*10+1) to
                     ' Ar(k*10+9) with J0011 to J0019.
@@ -520,6 +521,7 @@ Partial Public Class FPDCLASSjH30
             ' InnerException.
             Throw New Exception("DJOY07011F04 " & ex.Message, ex)
         Finally
+            If R2 IsNot Nothing Then R2.Dispose()
             ' R1 is disposed whether the loop finishes or throws.
             If R1 IsNot Nothing Then R1.Dispose()
         End Try

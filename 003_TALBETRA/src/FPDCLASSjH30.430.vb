@@ -229,6 +229,7 @@ Partial Public Class FPDCLASSjH30
                         & "t1.DIV=01+15 AND t2.DIV=02+15 AND t3.DIV=03+15 AND t4.DIV=04+15 AND t5.DIV=05+15 AND t6.DIV=06+15 AND t7.DIV=07+15 AND t8.DIV=08+15 AND t9.DIV=09+15 AND t10.DIV=10+15 AND t11.DIV=11+15 AND t12.DIV=12+15 AND t13.DIV=13+15 AND t14.DIV=14+15 AND t15.DIV=15+15"
 
 
+                    If dbREAD02 IsNot Nothing Then dbREAD02.Dispose()
                     dbREAD02 = dbj.ExecuteSql2(Sql)
                     ' Only indices 0–14 are filled; 15 stays Nothing. The array is new on each
                     ' pass, so values from the previous record cannot carry over.
@@ -317,6 +318,7 @@ Partial Public Class FPDCLASSjH30
                        & "t1.HCD=" & dbREAD01("tb1_HCD")
 
 
+                    If dbREAD02 IsNot Nothing Then dbREAD02.Dispose()
                     dbREAD02 = dbj.ExecuteSql2(Sql)
                     ' Indices 0–8 are used and 9 stays Nothing; a fresh array is made for each
                     ' record.
@@ -603,7 +605,8 @@ Partial Public Class FPDCLASSjH30
             ' Prefixes the method name and keeps the original error as InnerException.
             Throw New Exception("DJOY07011F06 " & ex.Message, ex)
         Finally
-            ' Only the outer reader is released here.
+            If dbREAD02 IsNot Nothing Then dbREAD02.Dispose()
+            ' The readers are released here.
             If dbREAD01 IsNot Nothing Then dbREAD01.Dispose()
         End Try
 

@@ -121,6 +121,7 @@ Partial Public Class FPDCLASSjH30
                     ' data_read stays Nothing.
                     SqlTbl2 += " AND t1.DIV=01+31 AND t2.DIV=02+31 AND t3.DIV=03+31 AND t4.DIV=04+31 AND t5.DIV=05+31 AND t6.DIV=06+31"
                     ''READ
+                    If readTbl_ds2 IsNot Nothing Then readTbl_ds2.Dispose()
                     readTbl_ds2 = dbj.ExecuteSql2(SqlTbl2)
                     ' An upper bound of 54 gives 55 elements. Slots 0 to 53 are filled and slot 54
                     ' is never used. Section tN owns nine slots starting at 9*(N-1), in the column
@@ -478,6 +479,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY07011F07 " & ex.Message, ex)
 
         Finally
+            If readTbl_ds2 IsNot Nothing Then readTbl_ds2.Dispose()
             If Not readTbl_ds Is Nothing Then
                 ' The outer reader is disposed on success and on failure alike.
                 readTbl_ds.Dispose()

@@ -426,6 +426,7 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             Throw New Exception("DJOY07011F08 " & ex.Message, ex)
         Finally
+            If DR2 IsNot Nothing Then DR2.Dispose()
             If DR1 IsNot Nothing Then
                 DR1.Dispose()
             End If

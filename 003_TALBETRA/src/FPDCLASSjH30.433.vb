@@ -78,9 +78,13 @@ Partial Public Class FPDCLASSjH30
                     SQLF = SQLF & "SELECT t1.J3501 As t1_J3501,t1.J3502 As t1_J3502,t1.J3503 As t1_J3503,t1.J3504 As t1_J3504,t1.J3505 As t1_J3505,t1.J3508 As t1_J3508,t1.J3509 As t1_J3509"
                     SQLF = SQLF & " FROM JISY08F122 As t1"
                     SQLF = SQLF & " WHERE  t1.NENDO='" & G_NENDO.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & RS("tb1_TCD") & " AND t1.HCD=" & RS("tb1_HCD")
+                    If RS2 IsNot Nothing Then RS2.Dispose()
                     RS2 = dbj.ExecuteSql2(SQLF)
-                    ' A slot stays Nothing when JISY08F122 has no row or the column is null.
+                    ' A slot keeps its start value when JISY08F122 has no row or the column is null.
                     Dim work_j35(7) As String
+                    For k As Integer = 0 To 6
+                        work_j35(k) = "0"
+                    Next
                     If RS2.HasRows = True Then
                         ' Only the first JISY08F122 row for the year, prefecture and insurer is
                         ' used.
@@ -165,6 +169,7 @@ Partial Public Class FPDCLASSjH30
             ' exception.
             Throw New System.Exception("DJOY07011F09 " + ex.Message, ex)
         Finally
+            If RS2 IsNot Nothing Then RS2.Dispose()
             '後処理
             If RS Is Nothing Then
             Else

@@ -155,6 +155,7 @@ Partial Public Class FPDCLASSjH30
                     ' The database sums 01+46 and the rest, so t1 to t6 read DIV 47 to 52, the six
                     ' DIVs following the main row's 46.
                     WW_Sql2 = WW_Sql2 & " AND t1.DIV=01+46 AND t2.DIV=02+46 AND t3.DIV=03+46 AND t4.DIV=04+46 AND t5.DIV=05+46 AND t6.DIV=06+46"
+                    If WW_DR2 IsNot Nothing Then WW_DR2.Dispose()
                     WW_DR2 = dbj.ExecuteSql2(WW_Sql2)
 
                     ' Holds 9 columns for each of the 6 joined sets at index set*9 + column
@@ -610,6 +611,7 @@ Partial Public Class FPDCLASSjH30
             ' counted in OUTCNT.
             Throw New Exception("DJOY07011F10 " & ex.Message, ex)
         Finally
+            If WW_DR2 IsNot Nothing Then WW_DR2.Dispose()
             ' Runs on both paths, so the main reader is released whether the loop finishes or
             ' throws.
             If WW_DR IsNot Nothing Then

@@ -164,9 +164,10 @@ Partial Public Class FPDCLASSjH30
                     ' Each sub-record kind sits at a fixed DIV offset from the main record's 53,
                     ' from t1 at 54 (01+53) up to t6 at 59 (06+53). The join is inner, so all six
                     ' must exist for the same NENDO, TCD and HCD. If any one is missing, the query
-                    ' returns no row and every jho slot stays Nothing.
+                    ' returns no row and every jho slot keeps its start value.
                     strSQL2 &= " AND t1.DIV=01+53 AND t2.DIV=02+53 AND t3.DIV=03+53 AND t4.DIV=04+53 AND t5.DIV=05+53 AND t6.DIV=06+53"
 
+                    If oReader2 IsNot Nothing Then oReader2.Dispose()
                     oReader2 = dbj.ExecuteSql2(strSQL2)
 
                     ' Upper bound 54 gives 55 slots, but only 0 to 53 are filled: nine columns for
@@ -524,6 +525,7 @@ Partial Public Class FPDCLASSjH30
             ' as InnerException.
             Throw New Exception("DJOY07011F11 " & ex.Message, ex)
         Finally
+            If oReader2 IsNot Nothing Then oReader2.Dispose()
             If oReader1 IsNot Nothing Then
                 oReader1.Dispose()
             End If

@@ -84,11 +84,15 @@ Partial Public Class FPDCLASSjH30
               & " AND " _
               & "t1.HCD=" & cmd("tb1_HCD")
 
+          If cmd2 IsNot Nothing Then cmd2.Dispose()
           cmd2 = dbj.ExecuteSql2(SORT)
 
-          ' Entries left unfilled stay Nothing when the second table has no row or the column is
+          ' Entries left unfilled keep their start value when the second table has no row or the column is
           ' null.
           Dim a(7) As String
+          For k As Integer = 0 To 6
+              a(k) = "0"
+          Next
           If cmd2.HasRows AndAlso cmd2.Read() Then
             If Not (IsDBNull(cmd2("t1_J4501"))) Then a(0) = cmd2("t1_J4501")
             If Not (IsDBNull(cmd2("t1_J4502"))) Then a(1) = cmd2("t1_J4502")
@@ -170,6 +174,7 @@ Partial Public Class FPDCLASSjH30
       ' The function name is prefixed and the cause kept as the inner exception.
       Throw New Exception("DJOY07011F12 " & ex.Message, ex)
     Finally
+        If cmd2 IsNot Nothing Then cmd2.Dispose()
       If cmd IsNot Nothing Then
         cmd.Dispose()
       End If

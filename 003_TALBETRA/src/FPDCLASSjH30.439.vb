@@ -103,9 +103,10 @@ Partial Public Class FPDCLASSjH30
                     ' Each alias is pinned to one DIV value: t1 to 2, t2 to 3, and so on up to t6
                     ' at 7. The join on NENDO, TCD and HCD then gives one row that holds DIV 2 to
                     ' 7 side by side. If any one of those six rows is missing for the key, the
-                    ' join returns nothing and every recdata_kenb slot stays Nothing.
+                    ' join returns nothing and every recdata_kenb slot keeps its start value.
                     strSQL_K += " AND t1.DIV=01+1 AND t2.DIV=02+1 AND t3.DIV=03+1 AND t4.DIV=04+1 AND t5.DIV=05+1 AND t6.DIV=06+1"
 
+                    If objReader_K2 IsNot Nothing Then objReader_K2.Dispose()
                     objReader_K2 = dbj.ExecuteSql2(strSQL_K)
 
                     Dim recdata_kenb(60) As String
@@ -193,6 +194,7 @@ Partial Public Class FPDCLASSjH30
                                 " t1.NENDO='" & NENDO_IN.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & objReader.Item("tb1_TCD") & _
                                 " AND t1.HCD=" & objReader.Item("tb1_HCD")
 
+                    If objReader_K2 IsNot Nothing Then objReader_K2.Dispose()
                     objReader_K2 = dbj.ExecuteSql2(strSQL_K)
 
                     Dim recdata_kenC(1) As String
@@ -404,6 +406,7 @@ Partial Public Class FPDCLASSjH30
             ' InnerException.
             Throw New System.Exception("DJOY07011FZ01 " & ex.Message, ex)
         Finally
+            If objReader_K2 IsNot Nothing Then objReader_K2.Dispose()
             ' objReader is disposed on every path, success or failure.
             If objReader IsNot Nothing Then objReader.Dispose()
         End Try

@@ -128,6 +128,7 @@ Partial Public Class FPDCLASSjH30
                             & " t1.NENDO='" & nendo.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & tb1("tb1_TCD") _
                             & " AND t1.HCD=" & tb1("tb1_HCD")
                 strSQL_B &= " AND t1.DIV=01+8 AND t2.DIV=02+8 AND t3.DIV=03+8 AND t4.DIV=04+8 AND t5.DIV=05+8 AND t6.DIV=06+8"
+                If tb1_B IsNot Nothing Then tb1_B.Dispose()
                 tb1_B = dbj.ExecuteSql2(strSQL_B)
 
                 Dim J0001_01 As String
@@ -977,6 +978,7 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             Throw New Exception("DJOY07011FZ02 " & ex.Message, ex)
         Finally
+            If tb1_B IsNot Nothing Then tb1_B.Dispose()
             If tb1 IsNot Nothing Then
                 tb1.Dispose()
             End If

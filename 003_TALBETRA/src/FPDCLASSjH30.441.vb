@@ -105,6 +105,7 @@ Partial Public Class FPDCLASSjH30
                                      " AND  t1.NENDO='" & JISY_DATE.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & objCmd("tb1_TCD") & " AND t1.HCD=" & objCmd("tb1_HCD")
                     strSQL = strSQL & " AND t1.DIV=01 AND t2.DIV=02 AND t3.DIV=03 AND t4.DIV=04 AND t5.DIV=05 AND t6.DIV=06 AND t7.DIV=07 AND t8.DIV=08 AND t9.DIV=09 AND t10.DIV=10 AND t11.DIV=11 AND t12.DIV=12 AND t13.DIV=13 AND t14.DIV=14 AND t15.DIV=15"
                     '処理月までの状態を取得する。
+                    If objCmd2 IsNot Nothing Then objCmd2.Dispose()
                     objCmd2 = dbj.ExecuteSql2(strSQL)
 
                     ' Indexes 0 to 14 hold the J0161 values of DIV 01 to 15 in order. Index 15 is
@@ -136,6 +137,7 @@ Partial Public Class FPDCLASSjH30
                     strSQL = strSQL & " FROM JISY08F122Z As t1"
                     strSQL = strSQL & " WHERE  t1.NENDO='" & JISY_DATE.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & objCmd("tb1_TCD") & " AND t1.HCD=" & objCmd("tb1_HCD")
                     '処理月までの状態を取得する。
+                    If objCmd2 IsNot Nothing Then objCmd2.Dispose()
                     objCmd2 = dbj.ExecuteSql2(strSQL)
 
                     ' Only indexes 0 to 8 are filled.
@@ -277,7 +279,8 @@ Partial Public Class FPDCLASSjH30
             ' inner one.
             Throw New Exception("DJOY07011FZ03 " & ex.Message, ex)
         Finally
-            ' Only the outer reader is disposed here, on every path.
+            If objCmd2 IsNot Nothing Then objCmd2.Dispose()
+            ' The readers are disposed here, on every path.
             If objCmd IsNot Nothing Then
                 objCmd.Dispose()
             End If

@@ -93,6 +93,7 @@ Partial Public Class FPDCLASSjH30
                         " AND t5.DIV=05+16" & _
                         " AND t6.DIV=06+16"
 
+                    If R_Reader2 IsNot Nothing Then R_Reader2.Dispose()
                     R_Reader2 = dbj.ExecuteSql2(SQL2)
 
                     Dim aryList1(60) As String
@@ -515,6 +516,7 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             Throw New Exception("DJOY07011FZ04 " & ex.Message, ex)
         Finally
+            If R_Reader2 IsNot Nothing Then R_Reader2.Dispose()
             If R_Reader IsNot Nothing Then
                 R_Reader.Dispose()
             End If

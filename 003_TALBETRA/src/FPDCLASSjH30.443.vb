@@ -56,6 +56,7 @@ Partial Public Class FPDCLASSjH30
                     wSQL = wSQL & " WHERE t1.NENDO = t2.NENDO" & " AND t1.TCD   = t2.TCD" & " AND t1.HCD   = t2.HCD" & " AND t1.NENDO = t3.NENDO" & " AND t1.TCD   = t3.TCD" & " AND t1.HCD   = t3.HCD" & " AND t1.NENDO = t4.NENDO" & " AND t1.TCD   = t4.TCD" & " AND t1.HCD   = t4.HCD" & " AND t1.NENDO = t5.NENDO" & " AND t1.TCD   = t5.TCD" & " AND t1.HCD   = t5.HCD" & " AND t1.NENDO = t6.NENDO" & " AND t1.TCD   = t6.TCD" & " AND t1.HCD   = t6.HCD" & " AND " & " t1.NENDO='" & wNENDO.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & jIDO("tb1_TCD") & " AND t1.HCD=" & jIDO("tb1_HCD")
                     wSQL = wSQL & " AND t1.DIV=01+23 AND t2.DIV=02+23 AND t3.DIV=03+23 AND t4.DIV=04+23 AND t5.DIV=05+23" & " AND t6.DIV=06+23"
 
+                    If jDAT IsNot Nothing Then jDAT.Dispose()
                     jDAT = CType(dbj.ExecuteSql2(wSQL), OdbcDataReader)
 
                     Dim wS_J(60) As String
@@ -301,6 +302,7 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             Throw New Exception("DJOY07011FZ05 " & ex.Message, ex)
         Finally
+            If jDAT IsNot Nothing Then jDAT.Dispose()
             If jIDO IsNot Nothing Then jIDO.Dispose()
         End Try
 

@@ -90,11 +90,15 @@ Partial Public Class FPDCLASSjH30
                     ' exist for this year, prefecture and insurer.
                     SQL2 = SQL2 & " AND t1.DIV=01+15 AND t2.DIV=02+15 AND t3.DIV=03+15 AND t4.DIV=04+15 AND t5.DIV=05+15 AND t6.DIV=06+15 AND t7.DIV=07+15 AND t8.DIV=08+15 AND t9.DIV=09+15 AND t10.DIV=10+15 AND t11.DIV=11+15 AND t12.DIV=12+15 AND t13.DIV=13+15 AND t14.DIV=14+15 AND t15.DIV=15+15"
 
+                    If drXX2 IsNot Nothing Then drXX2.Dispose()
                     drXX2 = dbj.ExecuteSql2(SQL2)
 
-                    ' Declared inside the loop so every slot starts as Nothing for each row and no
+                    ' Declared inside the loop so every slot starts as "0" for each row and no
                     ' value carries over from the previous insurer. Slots 0 to 14 are used.
                     Dim ArrayJ0161(15) As String
+                    For k As Integer = 0 To 14
+                        ArrayJ0161(k) = "0"
+                    Next
 
                     If drXX2.HasRows Then
                         ' Only the first row is read.
@@ -123,6 +127,7 @@ Partial Public Class FPDCLASSjH30
                     SQL2 = SQL2 & " FROM JISY08F122Z As t1"
                     SQL2 = SQL2 & " WHERE  t1.NENDO='" & wk_nendo.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & drXX("tb1_TCD") & " AND t1.HCD=" & drXX("tb1_HCD")
 
+                    If drXX2 IsNot Nothing Then drXX2.Dispose()
                     drXX2 = dbj.ExecuteSql2(SQL2)
 
                     ' Fresh per row like ArrayJ0161, and slots 0 to 8 are used.
@@ -242,7 +247,8 @@ Partial Public Class FPDCLASSjH30
             ' Prefixes the function name and keeps the original as the inner exception.
             Throw New Exception("DJOY07011FZ06 " & ex.Message, ex)
         Finally
-            ' Runs on success and on failure. It disposes only the outer reader.
+            If drXX2 IsNot Nothing Then drXX2.Dispose()
+            ' Runs on success and on failure. It disposes the readers.
             If drXX Is Nothing = False Then drXX.Dispose()
         End Try
 

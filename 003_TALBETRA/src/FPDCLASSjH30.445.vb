@@ -388,6 +388,7 @@ Partial Public Class FPDCLASSjH30
             ' InnerException so its stack trace survives.
             Throw New System.Exception("DJOY07011FZ07 " + ex.Message(), ex)
         Finally
+            If adoRS2 IsNot Nothing Then adoRS2.Dispose()
             ' This runs on both normal and exceptional exit, so the outer reader is released
             ' before an exception leaves.
             If adoRS IsNot Nothing Then adoRS.Dispose()

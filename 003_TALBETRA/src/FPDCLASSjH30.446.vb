@@ -135,6 +135,7 @@ Partial Public Class FPDCLASSjH30
                     ' The six aliases are the same table joined on NENDO, TCD and HCD. The DIV
                     ' values evaluate in SQL to 39 through 44 (01+38 through 06+38). If any one of
                     ' those six rows is missing, the join returns nothing.
+                    If ODR2 IsNot Nothing Then ODR2.Dispose()
                     ODR2 = dbj.ExecuteSql2(pSQLb)
 
                     ' A fresh array for each summary row, so no value carries over from the
@@ -521,6 +522,7 @@ Partial Public Class FPDCLASSjH30
             ' tracing.
             Throw New Exception("DJOY07011FZ08 " & ex.Message, ex)
         Finally
+            If ODR2 IsNot Nothing Then ODR2.Dispose()
             ' Runs on both success and failure, so the summary reader is released even when
             ' formatting throws midway.
             If ODR1 IsNot Nothing Then ODR1.Dispose()

@@ -94,6 +94,7 @@ Partial Public Class FPDCLASSjH30
                         " AND t1.TCD=" & MainDR("tb1_TCD") & _
                         " AND t1.HCD=" & MainDR("tb1_HCD")
 
+                    If Sub1Dr IsNot Nothing Then Sub1Dr.Dispose()
                     Sub1Dr = dbj.ExecuteSql2(SubTxt)
 
                     Dim TALBETRA20 As String() = New String(7) {}
@@ -170,6 +171,7 @@ Partial Public Class FPDCLASSjH30
             ' Prefixes the method name and keeps the first exception as InnerException.
             Throw New Exception("DJOY07011FZ09 " & ex.Message, ex)
         Finally
+            If Sub1Dr IsNot Nothing Then Sub1Dr.Dispose()
             If MainDR Is Nothing = False Then MainDR.Dispose()
         End Try
         DJOY07011FZ09 = True

@@ -139,6 +139,7 @@ Partial Public Class FPDCLASSjH30
                     ' inner-joined on NENDO, TCD and HCD, so one missing breakdown row makes the
                     ' whole query return nothing.
                     SQL1 = SQL1 & " AND t1.DIV=01+46 AND t2.DIV=02+46 AND t3.DIV=03+46 AND t4.DIV=04+46 AND t5.DIV=05+46 AND t6.DIV=06+46"
+                    If rs1 IsNot Nothing Then rs1.Dispose()
                     rs1 = dbj.ExecuteSql2(SQL1)
                     ' w(54) has 55 slots, 0..54. The nine columns of breakdown k (1..6) land in
                     ' w(9*(k-1)) through w(9*(k-1)+8), in the order J0001, J0011..J0015, J0017,
@@ -482,6 +483,7 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             Throw New Exception("DJOY07011FZ10 " & ex.Message, ex)
         Finally
+            If rs1 IsNot Nothing Then rs1.Dispose()
             If Not rs Is Nothing Then
                 'レコードセットを閉じる
                 rs.Dispose()

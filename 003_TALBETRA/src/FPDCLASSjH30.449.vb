@@ -210,6 +210,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' One query is issued per outer row, so the run time grows with the number of
                     ' matched years and insurers.
+                    If r1 IsNot Nothing Then r1.Dispose()
                     r1 = dbj.ExecuteSql2(sql1)
                     Dim t1_j0001 As String
                     Dim t2_j0001 As String
@@ -659,6 +660,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY07011FZ11 " & ex.Message, ex)
 
         Finally
+            If r1 IsNot Nothing Then r1.Dispose()
             ' This runs on both success and rethrow, so the outer reader is released before the
             ' exception leaves the method.
             If r IsNot Nothing Then

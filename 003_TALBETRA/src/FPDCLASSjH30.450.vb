@@ -58,8 +58,12 @@ Partial Public Class FPDCLASSjH30
                     ' first row is read.
                     SQL = SQL & " WHERE  t1.NENDO='" & JISY_NENDO.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & rsSELECTt1("tb1_TCD") & " AND t1.HCD=" & rsSELECTt1("tb1_HCD")
 
+                    If rsSELECTt2 IsNot Nothing Then rsSELECTt2.Dispose()
                     rsSELECTt2 = dbj.ExecuteSql2(SQL)
                     Dim JISYW(7) As String
+                    For k As Integer = 0 To 6
+                        JISYW(k) = "0"
+                    Next
                     If rsSELECTt2.HasRows = True AndAlso rsSELECTt2.Read() Then
                         If Not IsDBNull(rsSELECTt2("t1_J4501")) Then JISYW(0) = rsSELECTt2("t1_J4501")
                         If Not IsDBNull(rsSELECTt2("t1_J4502")) Then JISYW(1) = rsSELECTt2("t1_J4502")
@@ -135,6 +139,7 @@ Partial Public Class FPDCLASSjH30
             ' The method name is prefixed and the original exception kept as inner.
             Throw New Exception("DJOY07011FZ12 " & ex.Message, ex)
         Finally
+            If rsSELECTt2 IsNot Nothing Then rsSELECTt2.Dispose()
             If Not rsSELECTt1 Is Nothing Then
                 rsSELECTt1.Dispose()
             End If

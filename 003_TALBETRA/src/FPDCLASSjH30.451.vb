@@ -162,6 +162,7 @@ Partial Public Class FPDCLASSjH30
             ' method name so the failing export can be identified.
             Throw New Exception("DJOY07011FZ13 " & ex.Message, ex)
         Finally
+            If stw IsNot Nothing Then stw.Dispose()
             ' OUTCNT = -1 means no records. The loops do not run, and the empty file that was just
             ' created is removed.
             If OUTCNT = -1 And File.Exists(gPATH) Then

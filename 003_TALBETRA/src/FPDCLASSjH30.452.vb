@@ -589,6 +589,7 @@ Partial Public Class FPDCLASSjH30
             ' return.
             Throw New Exception("DJOY07013 " & ex.Message, ex)
         Finally
+            If fs1 IsNot Nothing Then fs1.Dispose()
             'ここで件数確認
             If OUTCNT = 0 And IO.File.Exists(gPATH) = True Then
                 IO.File.Delete(gPATH)

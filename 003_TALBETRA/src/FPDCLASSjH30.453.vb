@@ -112,6 +112,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' Each outer row runs two more queries, so one export makes 2n+1 database
                     ' round trips for n records.
+                    If rs1 IsNot Nothing Then rs1.Dispose()
                     rs1 = dbj.ExecuteSql2(strSQL)
                     ' KSAK1 is declared with upper bound 60, but only slots 0 to 59 are used.
                     ' Detail row k (0 to 5, for t1 to t6) fills slots k*10 to k*10+9: its J0001
@@ -191,6 +192,7 @@ Partial Public Class FPDCLASSjH30
                     strSQL = strSQL & " FROM JISY08F12C As t1"
                     strSQL = strSQL & " WHERE " _
                         & " t1.NENDO='" & 年度.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & rs("tb1_TCD") & " AND t1.HCD=" & rs("tb1_HCD")
+                    If rs1 IsNot Nothing Then rs1.Dispose()
                     rs1 = dbj.ExecuteSql2(strSQL)
                     Dim TYKENJ0151(1) As String
                     TYKENJ0151(0) = "0"
@@ -394,6 +396,7 @@ Partial Public Class FPDCLASSjH30
             ' be identified, and the original exception is kept as InnerException.
             Throw New Exception("DJOY07013F01 " & ex.Message, ex)
         Finally
+            If rs1 IsNot Nothing Then rs1.Dispose()
             ' rs is Nothing when ExecuteSql2 throws before assigning it, hence the check before
             ' Dispose. The outer reader is released on both the success and the failure path.
             If Not rs Is Nothing Then

@@ -114,6 +114,7 @@ Partial Public Class FPDCLASSjH30
                     ' not just that division.
                     sSQL2 = sSQL2 & " AND t1.DIV=01+8 AND t2.DIV=02+8 AND t3.DIV=03+8 AND t4.DIV=04+8 AND t5.DIV=05+8 AND t6.DIV=06+8"
 
+                    If MEJHA_dr2 IsNot Nothing Then MEJHA_dr2.Dispose()
                     MEJHA_dr2 = dbj.ExecuteSql2(sSQL2)
 
                     ' Bound 60 gives 61 slots, and only 0 to 59 are filled. Division k (0-based,
@@ -591,6 +592,7 @@ Partial Public Class FPDCLASSjH30
             ' inner exception.
             Throw New Exception("DJOY07013F02 " + ex.Message, ex)
         Finally
+            If MEJHA_dr2 IsNot Nothing Then MEJHA_dr2.Dispose()
             ' Disposes the year reader whether or not building the records failed.
             If MEJHA_dr1 IsNot Nothing Then
                 MEJHA_dr1.Dispose()

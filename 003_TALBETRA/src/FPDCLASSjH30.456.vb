@@ -137,6 +137,7 @@ Partial Public Class FPDCLASSjH30
                     ' reads the DIV=16 row, so changing the offset means changing both places.
                     SQLSTRING = SQLSTRING & " AND t1.DIV=" & "01" & "+" & "16" & " AND t2.DIV=" & "02" & "+" & "16" & " AND t3.DIV=" & "03" & "+" & "16" & " AND t4.DIV=" & "04" & "+" & "16" & " AND t5.DIV=" & "05" & "+" & "16" & " AND t6.DIV=" & "06" & "+" & "16"
 
+                    If JISYFDReader2 IsNot Nothing Then JISYFDReader2.Dispose()
                     JISYFDReader2 = dbj.ExecuteSql2(SQLSTRING)
 
                     ' Bounds 0 to 60 give 61 slots, but only 0 to 59 are filled, ten per category.
@@ -414,6 +415,7 @@ Partial Public Class FPDCLASSjH30
             ' OUTCNT.
             Throw New Exception("DJOY07013F04 " & ex.Message, ex)
         Finally
+            If JISYFDReader2 IsNot Nothing Then JISYFDReader2.Dispose()
 
             ' This dispose runs on both the success and the failure path.
             If Not (JISYFDReader1 Is Nothing) Then

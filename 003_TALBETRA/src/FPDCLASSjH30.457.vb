@@ -166,6 +166,7 @@ Partial Public Class FPDCLASSjH30
                     ' returns no row at all.
                     StrSQL_sub = StrSQL_sub & " AND t1.DIV=01+23 AND t2.DIV=02+23 AND t3.DIV=03+23 AND t4.DIV=04+23 AND t5.DIV=05+23 AND t6.DIV=06+23"
 
+                    If odrJISY2 IsNot Nothing Then odrJISY2.Dispose()
                     odrJISY2 = dbj.ExecuteSql2(StrSQL_sub)               'DBからのデータ取得処理
 
                     ' Slots 0 to 59 are filled as (table number - 1) * 10 + column position. J0001
@@ -570,6 +571,7 @@ Partial Public Class FPDCLASSjH30
             ' its message.
             Throw New Exception("DJOY07013F05 " + ex.Message, ex)
         Finally
+            If odrJISY2 IsNot Nothing Then odrJISY2.Dispose()
             ' Disposes the outer reader whether the loop ended normally or through an exception.
             If odrJISY IsNot Nothing Then
                 odrJISY.Dispose()

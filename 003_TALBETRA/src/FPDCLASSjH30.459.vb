@@ -106,6 +106,7 @@ Partial Public Class FPDCLASSjH30
                     ' t6 are the DIV 32 to 37 rows sharing the key of the DIV 31 row chosen by the
                     ' main query.
                     SQLtxt2 = SQLtxt2 & " AND t1.DIV=01+31 AND t2.DIV=02+31 AND t3.DIV=03+31 AND t4.DIV=04+31 AND t5.DIV=05+31 AND t6.DIV=06+31"
+                    If jrs2 IsNot Nothing Then jrs2.Dispose()
                     jrs2 = dbj.ExecuteSql2(SQLtxt2)
 
 
@@ -479,6 +480,7 @@ Partial Public Class FPDCLASSjH30
             ' InnerException.
             Throw New Exception("DJOY07013F07 " & ex.Message, ex)
         Finally
+            If jrs2 IsNot Nothing Then jrs2.Dispose()
             ' jrs1 is disposed on success and on failure alike.
             If Not jrs1 Is Nothing Then
                 jrs1.Dispose()

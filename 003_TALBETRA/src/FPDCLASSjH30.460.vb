@@ -143,6 +143,7 @@ Partial Public Class FPDCLASSjH30
                     ' category.
                     cmdText2 = cmdText2 & " AND t1.DIV=01+38 AND t2.DIV=02+38 AND t3.DIV=03+38 AND t4.DIV=04+38 AND t5.DIV=05+38 AND t6.DIV=06+38"
 
+                    If reader IsNot Nothing Then reader.Dispose()
                     reader = dbj.ExecuteSql2(cmdText2)
 
                     ' Re-dimensioned for every outer row so that one year's category values cannot
@@ -581,7 +582,8 @@ Partial Public Class FPDCLASSjH30
             ' they are.
             Throw New Exception("DJOY07013F08 " & ex.Message, ex)
         Finally
-            ' Only the outer reader is disposed here.
+            If reader IsNot Nothing Then reader.Dispose()
+            ' The readers are disposed here.
             If readcmd IsNot Nothing Then
                 readcmd.Dispose()
             End If

@@ -91,7 +91,8 @@ Partial Public Class FPDCLASSjH30
                                     & " AND t1.HCD=" & rs("tb1_HCD")
 
                     ' Only the first matching row is read. With no row, every amount below
-                    ' stays Nothing.
+                    ' stays "0".
+                    If rs1 IsNot Nothing Then rs1.Dispose()
                     rs1 = dbj.ExecuteSql2(SQL1)
 
                     ' Slots 0 to 6 are used and slot 7 is never filled. A NULL column leaves
@@ -204,6 +205,7 @@ Partial Public Class FPDCLASSjH30
             ' Prefixes the method name and keeps the original exception as InnerException.
             Throw New Exception("DJOY07013F09 " & ex.Message, ex)
         Finally
+            If rs1 IsNot Nothing Then rs1.Dispose()
             If Not rs Is Nothing Then
                 rs.Dispose()
             End If

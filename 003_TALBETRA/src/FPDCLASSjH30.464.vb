@@ -88,8 +88,12 @@ Partial Public Class FPDCLASSjH30
                     sqlStr12 += " FROM JISY08F12C As t1"
                     sqlStr12 += " WHERE  t1.NENDO='" & NENDO12.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & jisyDr12("tb1_TCD") & " AND t1.HCD=" & jisyDr12("tb1_HCD")
 
+                    If settaiDr12 IsNot Nothing Then settaiDr12.Dispose()
                     settaiDr12 = dbj.ExecuteSql2(sqlStr12)
                     Dim ResData(7) As String
+                    For k As Integer = 0 To 6
+                        ResData(k) = "0"
+                    Next
                     If settaiDr12.HasRows = True Then
                         settaiDr12.Read()
 
@@ -166,6 +170,7 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             Throw New Exception("DJOY07013F12 " & ex.Message, ex)
         Finally
+            If settaiDr12 IsNot Nothing Then settaiDr12.Dispose()
             If Not jisyDr12 Is Nothing Then
                 jisyDr12.Dispose()
             End If

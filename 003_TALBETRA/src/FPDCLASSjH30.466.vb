@@ -477,6 +477,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY07015 " & ex.Message, ex)
 
         Finally
+            If SW IsNot Nothing Then SW.Dispose()
             ' When no rows were written, an existing file at gPATH is deleted, so the caller gets
             ' no file rather than an empty one. Otherwise this run's row count is added to JISCNT.
             If OUTCNT = 0 And System.IO.File.Exists(gPATH) Then System.IO.File.Delete(gPATH) Else JISCNT += OUTCNT

@@ -450,6 +450,7 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             Throw New Exception("DJOY07015F01 " & ex.Message, ex)
         Finally
+            If DJOY07015F01Rd2 IsNot Nothing Then DJOY07015F01Rd2.Dispose()
             If DJOY07015F01Rd1 IsNot Nothing Then
                 DJOY07015F01Rd1.Dispose()
             End If

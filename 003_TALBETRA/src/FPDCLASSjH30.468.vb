@@ -104,6 +104,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' rs2 is replaced on every outer row, so only the current row's categories are
                     ' in reach.
+                    If rs2 IsNot Nothing Then rs2.Dispose()
                     rs2 = dbj.ExecuteSql2(strSQL2)
 
                     ' Index = 10 × (category − 1) + column. J0001 sits at column 0 and J0011 to
@@ -423,6 +424,7 @@ Partial Public Class FPDCLASSjH30
             ' the method name so the failing report can be identified.
             Throw New Exception("DJOY07015F02 " & ex.Message, ex)
         Finally
+            If rs2 IsNot Nothing Then rs2.Dispose()
             ' Runs on both success and failure paths.
             If rs IsNot Nothing Then rs.Dispose()
         End Try

@@ -76,11 +76,15 @@ Partial Public Class FPDCLASSjH30
                     ' detail row is read.
                     s2 = s2 & " WHERE  t1.NENDO='" & s年度.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & dw1("tb1_TCD") & " AND t1.HCD=" & dw1("tb1_HCD")
 
+                    If dw2 IsNot Nothing Then dw2.Dispose()
                     dw2 = dbj.ExecuteSql2(s2)
 
-                    ' Only slots 1 to 8 are used. A slot stays Nothing when there is no detail
+                    ' Only slots 1 to 8 are used. A slot keeps its start value when there is no detail
                     ' row or its column is NULL.
                     Dim dt(9) As String
+                    For k As Integer = 1 To 8
+                        dt(k) = "0"
+                    Next
 
                     If dw2.HasRows Then
                         dw2.Read()
@@ -174,6 +178,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY07015F03 " & ex.Message, ex)
 
         Finally
+            If dw2 IsNot Nothing Then dw2.Dispose()
             If Not (dw1 Is Nothing) Then
                 dw1.Dispose()
             End If

@@ -175,6 +175,7 @@ Partial Public Class FPDCLASSjH30
                     ' the join returns no row at all.
                     SSQLStr += " AND t1.DIV=01+16 AND t2.DIV=02+16 AND t3.DIV=03+16 AND t4.DIV=04+16 AND t5.DIV=05+16 AND t6.DIV=06+16"
 
+                    If myReader1 IsNot Nothing Then myReader1.Dispose()
                     myReader1 = CType(dbj.ExecuteSql2(SSQLStr), OdbcDataReader)
                     ' ReDim runs for every main row, so values from the previous insurer never
                     ' carry into this one. The bound 60 gives slots 0 to 60, and slots 0 to 59 are
@@ -569,6 +570,7 @@ Partial Public Class FPDCLASSjH30
             ' the inner exception.
             Throw New Exception("DJOY07015F04 " & ex.Message, ex)
         Finally
+            If myReader1 IsNot Nothing Then myReader1.Dispose()
             ' The main reader is disposed on both the success and the error path, and only if it
             ' was created.
             If myReader IsNot Nothing Then

@@ -482,6 +482,7 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             Throw New Exception("DJOY07015F05 " & ex.Message, ex)
         Finally
+            If dr2 IsNot Nothing Then dr2.Dispose()
             If Not dr1 Is Nothing Then
                 dr1.Dispose()
             End If

@@ -82,6 +82,7 @@ Partial Public Class FPDCLASSjH30
                             & " t1.NENDO='" & w年度.ToString("yyyy/MM/dd") & "'" _
                             & " AND t1.TCD=" & objReader("tb1_TCD") _
                             & " AND t1.HCD=" & objReader("tb1_HCD")
+                    If objReader4 IsNot Nothing Then objReader4.Dispose()
                     objReader4 = dbj.ExecuteSql2(strSQL4)
 
                     ' Slots 1 to 8 hold J2501 to J2506, J2508 and J2509 in that order. Slots 0 and
@@ -228,6 +229,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY07015F06 " + ex.Message, ex)
 
         Finally
+            If objReader4 IsNot Nothing Then objReader4.Dispose()
 
 
             ' Runs on failure too, so the main reader is released before the exception leaves.

@@ -130,6 +130,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' One extra query runs per control row, so the run time grows with the number
                     ' of years times insurers.
+                    If ItemRs IsNot Nothing Then ItemRs.Dispose()
                     ItemRs = dbj.ExecuteSql2(strw2)
 
                     '2018/04/02 No.1778 @S
@@ -506,8 +507,9 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY07015F07 " & ex.Message, ex)
 
         Finally
+            If ItemRs IsNot Nothing Then ItemRs.Dispose()
 
-            ' Only Rs is disposed here.
+            ' The readers are disposed here.
             If Rs IsNot Nothing Then
                 Rs.Dispose()
             End If

@@ -96,6 +96,7 @@ Partial Public Class FPDCLASSjH30
                     ' The SQL evaluates 01+38 through 06+38 to DIV 39 to 44. t1 is DIV 39 and t6
                     ' is DIV 44.
                     strSQL2 = strSQL2 & " AND t1.DIV=01+38 AND t2.DIV=02+38 AND t3.DIV=03+38 AND t4.DIV=04+38 AND t5.DIV=05+38 AND t6.DIV=06+38"
+                    If cmd2 IsNot Nothing Then cmd2.Dispose()
                     cmd2 = dbj.ExecuteSql2(strSQL2)
 
                     ' A new array is allocated on every pass of the loop. Values from the previous
@@ -543,6 +544,7 @@ Partial Public Class FPDCLASSjH30
             ' OUTCNT stays advanced.
             Throw New Exception("DJOY07015F08 " & ex.Message, ex)
         Finally
+            If cmd2 IsNot Nothing Then cmd2.Dispose()
             ' Runs on both normal and failing exits, so the outer reader is released either way.
             If cmd0 IsNot Nothing Then cmd0.Dispose()
         End Try

@@ -98,6 +98,7 @@ Partial Public Class FPDCLASSjH30
                                       "t1.TCD=" & rs("tb1_TCD") &
                                       " AND t1.HCD=" & rs("tb1_HCD")
 
+                    If rs3 IsNot Nothing Then rs3.Dispose()
                     rs3 = dbj.ExecuteSql2(w_sql3)
 
                     ' Eight slots, but only 0 to 6 are filled. When there is no detail row, every
@@ -279,6 +280,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY07015F09 " & ex.Message, ex)
 
         Finally
+            If rs3 IsNot Nothing Then rs3.Dispose()
 
             If rs IsNot Nothing Then : rs.Dispose() : End If
 

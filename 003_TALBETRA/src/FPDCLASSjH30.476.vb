@@ -195,6 +195,7 @@ Partial Public Class FPDCLASSjH30
                     strSQLno = strSQLno & " AND t6.DIV=06+46"
 
                     'Rno_READER練
+                    If Rno_READER IsNot Nothing Then Rno_READER.Dispose()
                     Rno_READER = dbj.ExecuteSql2(strSQLno)
 
                     ' Set k (t1 = 0 … t6 = 5) occupies indexes 9*k to 9*k+8, in the select order
@@ -464,6 +465,7 @@ Partial Public Class FPDCLASSjH30
             ' InnerException.
             Throw New Exception("DJOY07015F10 " & oExcept.Message, oExcept)
         Finally
+            If Rno_READER IsNot Nothing Then Rno_READER.Dispose()
             If R_READER IsNot Nothing Then
                 R_READER.Dispose()
             End If

@@ -178,6 +178,7 @@ Partial Public Class FPDCLASSjH30
                                                             " AND t5.DIV=05+53" & _
                                                             " AND t6.DIV=06+53"
 
+                    If rs2 IsNot Nothing Then rs2.Dispose()
                     rs2 = dbj.ExecuteSql2(SqlSTRING2)
                     ' Slots 0 to 53 hold the nine columns of each division row in order, so table
                     ' tN, column k lands at (N-1)*9+k. For example, t3_J0014 goes to 2*9+4 = 22.
@@ -411,7 +412,8 @@ Partial Public Class FPDCLASSjH30
             ' Adds the method name to the message and keeps the original as the inner exception.
             Throw New Exception("DJOY07015F11 " & ex.Message, ex)
         Finally
-            ' Only the outer reader is released here.
+            If rs2 IsNot Nothing Then rs2.Dispose()
+            ' The readers are released here.
             If rs IsNot Nothing Then
                 rs.Dispose()
             End If

@@ -85,6 +85,7 @@ Partial Public Class FPDCLASSjH30
                     & " t1.NENDO='" & TKYKNEN.ToString("yyyy/MM/dd") & "'" & " AND " _
                     & "t1.TCD=" & ODR1("tb1_TCD") & " AND " _
                     & "t1.HCD=" & ODR1("tb1_HCD")
+                    If ODR2 IsNot Nothing Then ODR2.Dispose()
                     ODR2 = dbj.ExecuteSql2(SQLS2)
                     Dim W31(7) As String
                     ' Only the first detail row for the year, prefecture and insurer is used.
@@ -176,6 +177,7 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             Throw New Exception("DJOY07015F12" & " " & ex.Message, ex)
         Finally
+            If ODR2 IsNot Nothing Then ODR2.Dispose()
             If ODR1 IsNot Nothing Then '---追加　2018/01/29
                 ODR1.Dispose()
             End If

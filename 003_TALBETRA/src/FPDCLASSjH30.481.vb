@@ -86,6 +86,7 @@ Partial Public Class FPDCLASSjH30
 
                     SQL1 = SQL1 & " AND t1.DIV=01+1 AND t2.DIV=02+1 AND t3.DIV=03+1 AND t4.DIV=04+1 AND t5.DIV=05+1 AND t6.DIV=06+1"
 
+                    If rsaM IsNot Nothing Then rsaM.Dispose()
                     rsaM = dbj.ExecuteSql2(SQL1)
 
                     Dim R1(60) As String
@@ -173,6 +174,7 @@ Partial Public Class FPDCLASSjH30
                     & " AND t1.TCD=" & rsaD("tb1_TCD") _
                     & " AND t1.HCD=" & rsaD("tb1_HCD")
 
+                    If rsaM IsNot Nothing Then rsaM.Dispose()
                     rsaM = dbj.ExecuteSql2(SQL1)
 
                     Dim R2(1) As String
@@ -411,6 +413,7 @@ Partial Public Class FPDCLASSjH30
         Catch er As Exception
             Throw New Exception("DJOY07016F01 " & er.Message, er)
         Finally
+            If rsaM IsNot Nothing Then rsaM.Dispose()
             If rsaD IsNot Nothing Then
                 rsaD.Dispose()
             End If

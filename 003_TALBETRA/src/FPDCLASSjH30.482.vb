@@ -97,6 +97,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' reader2 is reassigned for every record. Only its first row is used, so any
                     ' further rows for the same key are ignored.
+                    If reader2 IsNot Nothing Then reader2.Dispose()
                     reader2 = dbj.ExecuteSql2(SQL2)
 
                     'レコードが取得できた場合、取得値を変数に一時格納する
@@ -632,6 +633,7 @@ Partial Public Class FPDCLASSjH30
             ' InnerException. The Finally block still runs and disposes reader1.
             Throw New Exception("DJOY07016F02 " & ex.Message, ex)
         Finally
+            If reader2 IsNot Nothing Then reader2.Dispose()
             ' reader1 is disposed on both the success path and the failure path.
             If reader1 IsNot Nothing Then
                 reader1.Dispose()

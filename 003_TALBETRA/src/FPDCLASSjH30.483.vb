@@ -116,6 +116,7 @@ Partial Public Class FPDCLASSjH30
                     ' Changing the offset moves every detail row at once.
                     SQL = SQL & " AND t1.DIV=01+16 AND t2.DIV=02+16 AND t3.DIV=03+16 AND t4.DIV=04+16 AND t5.DIV=05+16 AND t6.DIV=06+16"
 
+                    If DataReader_2 IsNot Nothing Then DataReader_2.Dispose()
                     DataReader_2 = dbj.ExecuteSql2(SQL)
 
                     ' This gives 61 slots, 0 to 60, and slot 60 is never filled. Detail row k
@@ -750,6 +751,7 @@ Partial Public Class FPDCLASSjH30
             ' InnerException.
             Throw New Exception("DJOY07016F04 " + ex.Message, ex)
         Finally
+            If DataReader_2 IsNot Nothing Then DataReader_2.Dispose()
             '終了
             '---------------------------------------------------------
             ' データベースクローズ 

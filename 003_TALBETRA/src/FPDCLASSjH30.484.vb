@@ -193,6 +193,7 @@ Partial Public Class FPDCLASSjH30
                     strSQL2 = strSQL2 & " AND t1.DIV=01+23 AND t2.DIV=02+23 AND t3.DIV=03+23 AND t4.DIV=04+23 AND t5.DIV=05+23 AND t6.DIV=06+23"
 
                     'SQL文の実行
+                    If dr2 IsNot Nothing Then dr2.Dispose()
                     dr2 = dbj.ExecuteSql2(strSQL2)
 
                     ' Slots 0 to 59 are used. Table tk's columns go to (k-1)*10 + position, where
@@ -470,6 +471,7 @@ Partial Public Class FPDCLASSjH30
             ' and counts added before the failure remain in JISYFDW and OUTCNT.
             Throw New Exception("DJOY07016F05 " & ex.Message, ex)
         Finally
+            If dr2 IsNot Nothing Then dr2.Dispose()
             ' Releases the main reader on success and on failure alike.
             If dr1 IsNot Nothing Then dr1.Dispose()
         End Try

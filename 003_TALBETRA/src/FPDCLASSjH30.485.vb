@@ -114,6 +114,7 @@ Partial Public Class FPDCLASSjH30
                     buf2 &= " AND " _
                         & " t1.NENDO='" & tNENDO.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & OdbcDr.Item("tb1_TCD") & " AND t1.HCD=" & OdbcDr.Item("tb1_HCD")
                     buf2 &= " AND t1.DIV=01+15 AND t2.DIV=02+15 AND t3.DIV=03+15 AND t4.DIV=04+15 AND t5.DIV=05+15 AND t6.DIV=06+15 AND t7.DIV=07+15 AND t8.DIV=08+15 AND t9.DIV=09+15 AND t10.DIV=10+15 AND t11.DIV=11+15 AND t12.DIV=12+15 AND t13.DIV=13+15 AND t14.DIV=14+15 AND t15.DIV=15+15"
+                    If OdbcDr2 IsNot Nothing Then OdbcDr2.Dispose()
                     OdbcDr2 = CType(dbj.ExecuteSql2(buf2), System.Data.Odbc.OdbcDataReader)
                     ' Only indexes 0 to 14 are filled; the last slot of the array stays unused.
                     Dim j0161(15) As String
@@ -143,8 +144,12 @@ Partial Public Class FPDCLASSjH30
                     buf2 &= " FROM JISY08F12B As t1"
                     buf2 &= " WHERE " _
                         & " t1.NENDO='" & tNENDO.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & OdbcDr.Item("tb1_TCD") & " AND t1.HCD=" & OdbcDr.Item("tb1_HCD")
+                    If OdbcDr2 IsNot Nothing Then OdbcDr2.Dispose()
                     OdbcDr2 = CType(dbj.ExecuteSql2(buf2), System.Data.Odbc.OdbcDataReader)
                     Dim j2511(9) As String
+                    For k As Integer = 0 To 8
+                        j2511(k) = "0"
+                    Next
                     ' J2507 is not read here. Slot 0 holds J2311, slots 1 to 6 hold J2501 to
                     ' J2506, and slots 7 and 8 hold J2508 and J2509. They land in output columns
                     ' 101 to 109 in that order.
@@ -256,7 +261,8 @@ Partial Public Class FPDCLASSjH30
             ' the inner exception.
             Throw New Exception("DJOY07016F06 " & ex.Message, ex)
         Finally
-            ' The Finally block disposes only the outer reader.
+            If OdbcDr2 IsNot Nothing Then OdbcDr2.Dispose()
+            ' The Finally block disposes the readers.
             If OdbcDr IsNot Nothing Then OdbcDr.Dispose()
         End Try
 

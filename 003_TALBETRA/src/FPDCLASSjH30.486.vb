@@ -107,6 +107,7 @@ Partial Public Class FPDCLASSjH30
                                       " AND t5.DIV=05+31" & _
                                       " AND t6.DIV=06+31"
 
+                    If OdbcDRsub IsNot Nothing Then OdbcDRsub.Dispose()
                     OdbcDRsub = dbj.ExecuteSql2(SELSQL)
 
                     ' Section N's nine values occupy slots 9*(N-1) to 9*(N-1)+8, in the column
@@ -462,6 +463,7 @@ Partial Public Class FPDCLASSjH30
             ' InnerException.
             Throw New Exception("DJOY07016F07 " & ex.Message, ex)
         Finally
+            If OdbcDRsub IsNot Nothing Then OdbcDRsub.Dispose()
             'OdbcDRmain クローズ
             If OdbcDRmain IsNot Nothing Then
                 ' This runs whether the loop completed or threw.

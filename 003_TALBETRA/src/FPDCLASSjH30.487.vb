@@ -133,6 +133,7 @@ Partial Public Class FPDCLASSjH30
                              & " AND t5.DIV=05+38" _
                              & " AND t6.DIV=06+38"
 
+                    If objJDR IsNot Nothing Then objJDR.Dispose()
                     objJDR = dbj.ExecuteSql2(SQLstr2)
 
                     ' Detail row r (0 for DIV 39 to 5 for DIV 44) fills arr(9*r) to arr(9*r + 8)
@@ -492,6 +493,7 @@ Partial Public Class FPDCLASSjH30
             ' counted in OUTCNT.
             Throw New Exception("DJOY07016F08 " & ex.Message, ex)
         Finally
+            If objJDR IsNot Nothing Then objJDR.Dispose()
             ' The header reader is disposed on both success and failure.
             If (Not objJHDR Is Nothing) Then
                 objJHDR.Dispose()

@@ -85,9 +85,10 @@ Partial Public Class FPDCLASSjH30
                     ' The six joined rows are the category rows stored under DIV 47 to 52; the
                     ' database adds 01+46 through 06+46. These are inner joins, so a year that
                     ' lacks any one of the six rows returns no row at all, and every category
-                    ' value below stays Nothing.
+                    ' value below keeps its start value.
                     iSQL2 += " AND t1.DIV=01+46 AND t2.DIV=02+46 AND t3.DIV=03+46 AND t4.DIV=04+46 AND t5.DIV=05+46 AND t6.DIV=06+46"
 
+                    If ibuf2 IsNot Nothing Then ibuf2.Dispose()
                     ibuf2 = dbj.ExecuteSql2(iSQL2)
                     ' iArray(54) has slots 0 to 54, but only 0 to 53 are filled. Each category
                     ' takes nine slots in the order J0001, J0011-J0015, J0017-J0019, so table tk
@@ -453,6 +454,7 @@ Partial Public Class FPDCLASSjH30
             ' InnerException, so the ODBC error stays visible to callers.
             Throw New Exception("DJOY07016F10 " & ex.Message, ex)
         Finally
+            If ibuf2 IsNot Nothing Then ibuf2.Dispose()
             ' iBuf is disposed both when the loop finishes and when it throws.
             If Not iBuf Is Nothing Then
                 iBuf.Dispose()

@@ -169,6 +169,7 @@ Partial Public Class FPDCLASSjH30
                     strSQL0 = strSQL0 & _
                        " AND t1.DIV=01+53 AND t2.DIV=02+53 AND t3.DIV=03+53 AND t4.DIV=04+53 AND t5.DIV=05+53 AND t6.DIV=06+53"
 
+                    If dbReader0 IsNot Nothing Then dbReader0.Dispose()
                     dbReader0 = dbj.ExecuteSql2(strSQL0)
 
                     ' 55 slots, with indices 0 to 53 holding six categories of nine columns each;
@@ -532,6 +533,7 @@ Partial Public Class FPDCLASSjH30
             ' InnerException.
             Throw New Exception("DJOY07016F11 " & ex.Message, ex)
         Finally
+            If dbReader0 IsNot Nothing Then dbReader0.Dispose()
             If dbReader IsNot Nothing Then
                 dbReader.Dispose()
             End If

@@ -466,6 +466,7 @@ Partial Public Class FPDCLASSjH30
             ' as the inner exception.
             Throw New Exception("DJOY07021 " & ex.Message, ex)
         Finally
+            If FP IsNot Nothing Then FP.Dispose()
             ' This runs on success and on failure. When no row was written the file is
             ' removed. Otherwise the number of rows written (not lines) is added to JISCNT,
             ' including rows written before an error.

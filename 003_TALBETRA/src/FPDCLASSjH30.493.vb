@@ -1191,6 +1191,7 @@ Partial Public Class FPDCLASSjH30
             ' InnerException for the caller.
             Throw New Exception("DJOY070211 " & ex.Message, ex)
         Finally
+            If JWR IsNot Nothing Then JWR.Dispose()
             ' This runs on failure too. If no insurer was written and the file exists, the file is
             ' deleted and JISCNT is left as it was. Otherwise the number of insurers written is
             ' added to JISCNT. A run that fails after writing some insurers therefore keeps its

@@ -155,6 +155,7 @@ Partial Public Class FPDCLASSjH30
                     ' vardata amount slot keeps "0".
                     stARRAYSQL = stARRAYSQL & " AND t1.DIV=01+1 AND t2.DIV=02+1 AND t3.DIV=03+1 AND t4.DIV=04+1 AND t5.DIV=05+1 AND t6.DIV=06+1"
 
+                    If OdbcSelect2 IsNot Nothing Then OdbcSelect2.Dispose()
                     OdbcSelect2 = dbj.ExecuteSql2(stARRAYSQL)
 
                     ' 横持ち用データ格納変数
@@ -244,6 +245,7 @@ Partial Public Class FPDCLASSjH30
                                                     " AND t1.HCD=" & OdbcSelect1("tb1_HCD") & _
                                                     " AND t1.KBN   = '" & OdbcSelect1("tb1_KBN") & "'"
 
+                    If OdbcSelect2 IsNot Nothing Then OdbcSelect2.Dispose()
                     OdbcSelect2 = dbj.ExecuteSql2(stARRAYSQL)
 
                     ' 横持ち用データ格納変数
@@ -733,6 +735,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY070211F01 " & ex.Message, ex)
 
         Finally
+            If OdbcSelect2 IsNot Nothing Then OdbcSelect2.Dispose()
             ' The Finally runs on both success and failure, so the outer reader is released either
             ' way.
             If OdbcSelect1 Is Nothing = False Then

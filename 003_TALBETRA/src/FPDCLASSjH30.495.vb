@@ -52,6 +52,7 @@ Partial Public Class FPDCLASSjH30
                     保険者別蓄計取得内容 = 保険者別蓄計取得内容 & " WHERE t1.NENDO = t2.NENDO AND t1.TCD   = t2.TCD AND t1.HCD   = t2.HCD AND t1.KBN = t2.KBN AND t1.NENDO = t3.NENDO AND t1.TCD   = t3.TCD AND t1.HCD   = t3.HCD AND t1.KBN = t3.KBN AND t1.NENDO = t4.NENDO AND t1.TCD   = t4.TCD AND t1.HCD   = t4.HCD AND t1.KBN = t4.KBN AND t1.NENDO = t5.NENDO AND t1.TCD   = t5.TCD AND t1.HCD   = t5.HCD AND t1.KBN = t5.KBN AND t1.NENDO = t6.NENDO AND t1.TCD   = t6.TCD AND t1.HCD   = t6.HCD AND t1.KBN = t6.KBN AND " _
                                   & " t1.NENDO='" & work年度.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & rdata1("tb1_TCD") & " AND t1.HCD=" & rdata1("tb1_HCD") & " AND t1.KBN   = '" & rdata1("tb1_KBN") & "'"
                     保険者別蓄計取得内容 = 保険者別蓄計取得内容 & " AND t1.DIV=01+8 AND t2.DIV=02+8 AND t3.DIV=03+8 AND t4.DIV=04+8 AND t5.DIV=05+8 AND t6.DIV=06+8"
+                    If rdata2 IsNot Nothing Then rdata2.Dispose()
                     rdata2 = dbj.ExecuteSql2(保険者別蓄計取得内容)
 
                     Dim qFPDtheela() As String = New String(60) {}
@@ -277,6 +278,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY070211F02 " & ex.Message, ex)
 
         Finally
+            If rdata2 IsNot Nothing Then rdata2.Dispose()
             If rdata1 IsNot Nothing Then
                 rdata1.Dispose()
             End If

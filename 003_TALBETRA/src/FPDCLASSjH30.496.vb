@@ -94,12 +94,15 @@ Partial Public Class FPDCLASSjH30
                                         " AND t1.HCD=" & rrs("tb1_HCD") &
                                         " AND t1.KBN   = '" & rrs("tb1_KBN") & "'"
 
+                    If rrs3 IsNot Nothing Then rrs3.Dispose()
                     rrs3 = dbj.ExecuteSql2(SqlSTRm)
 
-                    ' Entries stay Nothing when there is no detail row or a column is null. The
-                    ' Decimal.Parse calls below then fail and the whole call throws, so every
-                    ' detail column must be present.
+                    ' Amount entries stay "0" when there is no detail row or a column is null, and
+                    ' are written as zero.
                     Dim 件数デイリー(8) As String
+                    For k As Integer = 0 To 7
+                        件数デイリー(k) = "0"
+                    Next
                     If rrs3.HasRows AndAlso rrs3.Read Then
                         If IsDBNull(rrs3("t1_J1501")) = False Then
                             件数デイリー(0) = rrs3("t1_J1501")
@@ -188,6 +191,7 @@ Partial Public Class FPDCLASSjH30
             ' Prefixes the function name and keeps the original exception as the inner one.
             Throw New Exception("DJOY070211F03 " & ex.Message, ex)
         Finally
+            If rrs3 IsNot Nothing Then rrs3.Dispose()
             If rrs IsNot Nothing Then rrs.Dispose()
         End Try
         ' This is reached only when no exception occurred.

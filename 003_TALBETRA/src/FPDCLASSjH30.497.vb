@@ -129,6 +129,7 @@ Partial Public Class FPDCLASSjH30
                     ' block of myWareki each subtotal row lands in. The main row itself is DIV 16
                     ' in the first query.
                     SelectCommandText2 = SelectCommandText2 & " AND t1.DIV=01+16 AND t2.DIV=02+16 AND t3.DIV=03+16 AND t4.DIV=04+16 AND t5.DIV=05+16 AND t6.DIV=06+16"
+                    If OdbcReader2 IsNot Nothing Then OdbcReader2.Dispose()
                     OdbcReader2 = dbj.ExecuteSql2(SelectCommandText2)
 
                     ' When no row has all six subtotals, the join returns nothing and every slot
@@ -478,6 +479,7 @@ Partial Public Class FPDCLASSjH30
             ' the inner exception.
             Throw New Exception(fcnName & " " & ex.Message, ex)
         Finally
+            If OdbcReader2 IsNot Nothing Then OdbcReader2.Dispose()
             ' This runs on both success and failure.
             If OdbcReader IsNot Nothing Then OdbcReader.Dispose()
         End Try

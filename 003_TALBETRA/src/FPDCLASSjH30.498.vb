@@ -129,6 +129,7 @@ Partial Public Class FPDCLASSjH30
                     SSQLChk1 = SSQLChk1 & " AND t1.DIV=01+23 AND t2.DIV=02+23 AND t3.DIV=03+23 AND t4.DIV=04+23 AND t5.DIV=05+23 AND t6.DIV=06+23"
 
 
+                    If DRChk1 IsNot Nothing Then DRChk1.Dispose()
                     DRChk1 = dbj.ExecuteSql2(SSQLChk1)
                     ' Only indices 0 to 59 are filled. The entry is 10 × (sub-category − 1) +
                     ' column position, where J0001 is position 0 and J0011 to J0019 are positions
@@ -525,6 +526,7 @@ Partial Public Class FPDCLASSjH30
             ' name added in front.
             Throw New Exception("DJOY070211F05 " & ex.Message, ex)
         Finally
+            If DRChk1 IsNot Nothing Then DRChk1.Dispose()
             If DRChks1 IsNot Nothing Then
                 DRChks1.Dispose()
             End If

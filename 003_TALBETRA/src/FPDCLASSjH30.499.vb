@@ -83,6 +83,7 @@ Partial Public Class FPDCLASSjH30
                     & " AND t1.HCD=" & cn2("tb1_HCD") _
                     & " AND t1.KBN   = '" & cn2("tb1_KBN") & "'"
 
+                    If cn3 IsNot Nothing Then cn3.Dispose()
                     cn3 = dbj.ExecuteSql2(全ーSQL2)
 
                     ' When no JISY08KF722 row matches, or a column is null, the matching entry
@@ -165,6 +166,7 @@ Partial Public Class FPDCLASSjH30
             ' inner exception.
             Throw New Exception("DJOY070211F06 " & ex.Message, ex)
         Finally
+            If cn3 IsNot Nothing Then cn3.Dispose()
             If Not cn2 Is Nothing Then
                 cn2.Dispose()
             End If

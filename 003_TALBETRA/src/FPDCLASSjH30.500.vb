@@ -107,6 +107,7 @@ Partial Public Class FPDCLASSjH30
                     WW_Array = WW_Array & " AND t1.DIV=01+31 AND t2.DIV=02+31 AND t3.DIV=03+31 AND t4.DIV=04+31 AND t5.DIV=05+31 AND t6.DIV=06+31"
 
                     ' A new reader is opened for every summary row.
+                    If depwsdr IsNot Nothing Then depwsdr.Dispose()
                     depwsdr = dbj.ExecuteSql2(WW_Array)
 
                     ' J001(54) gives 55 slots, 0 to 54, and the reads below fill 0 to 53. A slot
@@ -507,6 +508,7 @@ Partial Public Class FPDCLASSjH30
             ' section failed. The original exception is kept as InnerException.
             Throw New Exception("DJOY070211F07 " & ex.Message, ex)
         Finally
+            If depwsdr IsNot Nothing Then depwsdr.Dispose()
             ' This runs on success and on the rethrow alike, so the summary reader is released
             ' either way.
             If Not (uc Is Nothing) Then

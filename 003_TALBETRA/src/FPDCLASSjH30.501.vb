@@ -105,6 +105,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' One query runs per total row, so a wide year range or many insurers means
                     ' that many round trips.
+                    If dbReader3 IsNot Nothing Then dbReader3.Dispose()
                     dbReader3 = dbj.ExecuteSql2(SQL3)
 
                     ' Every value stays Nothing unless the sub-division query returns the column
@@ -529,6 +530,7 @@ Partial Public Class FPDCLASSjH30
             ' InnerException, so the failing step can still be traced.
             Throw New Exception("DJOY070211F08 " & ex.Message, ex)
         Finally
+            If dbReader3 IsNot Nothing Then dbReader3.Dispose()
             ' Runs on both success and failure, so the outer reader is released even when a record
             ' fails mid-loop.
             If dbReader2 IsNot Nothing Then dbReader2.Dispose()

@@ -104,6 +104,7 @@ Partial Public Class FPDCLASSjH30
                     SQL2 = SQL2 & " WHERE " & _
                             " t1.NENDO='" & 年度.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & cmd("tb1_TCD") & " AND t1.HCD=" & cmd("tb1_HCD") & " AND t1.KBN   = '" & Replace(cmd("tb1_KBN").ToString(), "'", "''") & "'"
 
+                    If cmd2 IsNot Nothing Then cmd2.Dispose()
                     cmd2 = dbj.ExecuteSql2(SQL2)
 
                     ' Defaults to "0", so a missing supplementary row or a NULL column still gives
@@ -182,6 +183,7 @@ Partial Public Class FPDCLASSjH30
             ' Keeps the original exception as the inner exception.
             Throw New Exception("DJOY070211F09 " & ex.Message, ex)
         Finally
+            If cmd2 IsNot Nothing Then cmd2.Dispose()
             If Not cmd Is Nothing Then
                 cmd.Dispose()
             End If

@@ -108,6 +108,7 @@ Partial Public Class FPDCLASSjH30
 
                     strMainSql &= " AND t1.DIV=01+46 AND t2.DIV=02+46 AND t3.DIV=03+46 AND t4.DIV=04+46 AND t5.DIV=05+46 AND t6.DIV=06+46"
 
+                    If drMX1 IsNot Nothing Then drMX1.Dispose()
                     drMX1 = dbj.ExecuteSql2(strMainSql)
 
                     ' Indexes 0 to 53 hold the six joined tables, nine columns each, in the order
@@ -504,8 +505,9 @@ Partial Public Class FPDCLASSjH30
             ' record already counted in OUTCNT stays in JISYFDW partly filled.
             Throw New Exception("DJOY070211F10 " & ex.Message, ex)
         Finally
-            ' Only the outer reader is closed here. Its initial Nothing covers a failure before it
-            ' was opened.
+            If drMX1 IsNot Nothing Then drMX1.Dispose()
+            ' The readers are closed here. Their initial Nothing covers a failure before they
+            ' were opened.
             If drMX IsNot Nothing Then
                 drMX.Dispose()
             End If

@@ -107,6 +107,7 @@ Partial Public Class FPDCLASSjH30
                     ' alias tN and sits on top of the base DIV of 53. If any one of the six rows
                     ' is missing, the inner join returns nothing.
                     sqlstr1 = sqlstr1 & " AND t1.DIV=01+53 AND t2.DIV=02+53 AND t3.DIV=03+53 AND t4.DIV=04+53 AND t5.DIV=05+53 AND t6.DIV=06+53"
+                    If reader1 IsNot Nothing Then reader1.Dispose()
                     reader1 = dbj.ExecuteSql2(sqlstr1)
                     ' Slots 0 to 53 hold nine columns for each of the six detail rows. Row tN
                     ' starts at (N-1)*9, with the columns in the order J0001, J0011, J0012, J0013,
@@ -469,6 +470,7 @@ Partial Public Class FPDCLASSjH30
             ' failed. The original exception is kept as InnerException.
             Throw New Exception("DJOY070211F11 " & ex.Message, ex)
         Finally
+            If reader1 IsNot Nothing Then reader1.Dispose()
             ' Runs on both the normal and the exception path.
             If Not reader Is Nothing Then
                 reader.Dispose()

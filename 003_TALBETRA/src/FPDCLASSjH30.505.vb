@@ -77,6 +77,7 @@ Partial Public Class FPDCLASSjH30
                               " AND t1.HCD=" & OcmS("tb1_HCD") &
                               " AND t1.KBN   = '" & OcmS("tb1_KBN") & "'"
 
+                    If OcmL IsNot Nothing Then OcmL.Dispose()
                     OcmL = dbj.ExecuteSql2(WRKSQL)
 
                     Dim wk(7) As String
@@ -137,6 +138,7 @@ Partial Public Class FPDCLASSjH30
         Catch ex As System.Exception
             Throw New System.Exception("DJOY070211F12 " + ex.Message, ex)
         Finally
+            If OcmL IsNot Nothing Then OcmL.Dispose()
             If IsNothing(OcmS) = False Then OcmS.Dispose()
         End Try
         DJOY070211F12 = True

@@ -132,6 +132,7 @@ Partial Public Class FPDCLASSjH30
                                             & "t4" & ".DIV=" & "04+1" & " AND " _
                                             & "t5" & ".DIV=" & "05+1" & " AND " _
                                             & "t6" & ".DIV=" & "06+1"
+                    If dbReadert IsNot Nothing Then dbReadert.Dispose()
                     dbReadert = dbj.ExecuteSql2(tblSQL)
 
                     ' Has 61 slots, of which 0 to 59 are used. Block k (t1 = 0) starts at 10*k,
@@ -344,6 +345,7 @@ Partial Public Class FPDCLASSjH30
                                 & "t1" & ".TCD=" & dbReader("tb1_TCD") & " AND " _
                                 & "t1" & ".HCD=" & dbReader("tb1_HCD")
 
+                    If dbReadert IsNot Nothing Then dbReadert.Dispose()
                     dbReadert = dbj.ExecuteSql2(tblSQL)
 
                     ' Only slot 0 is used.
@@ -578,6 +580,7 @@ Partial Public Class FPDCLASSjH30
             ' points at the partly filled one.
             Throw New Exception("DJOY07021F01 " + ex.Message, ex)
         Finally
+            If dbReadert IsNot Nothing Then dbReadert.Dispose()
             ' Runs on both the success and the failure path, so the outer reader is released even
             ' when a row fails midway.
             If dbReader IsNot Nothing Then dbReader.Dispose()

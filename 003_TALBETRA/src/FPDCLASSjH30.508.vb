@@ -118,11 +118,15 @@ Partial Public Class FPDCLASSjH30
                                               "t1.HCD=" & EXTRCTSR.Item("tb1_HCD")
 
 
+                    If EXTRCSBSR IsNot Nothing Then EXTRCSBSR.Dispose()
                     EXTRCSBSR = dbj.ExecuteSql2(EXTRCSBSQL)
 
-                    ' Slots 0 to 7 hold the eight detail columns. An entry stays Nothing when
+                    ' Slots 0 to 7 hold the eight detail columns. An entry keeps its start value when
                     ' there is no detail row or when its column is NULL.
                     Dim in_arrayList(8) As String
+                    For k As Integer = 0 To 7
+                        in_arrayList(k) = "0"
+                    Next
                     ' Only the first matching detail row is read.
                     If EXTRCSBSR.HasRows = True AndAlso EXTRCSBSR.Read = True Then
 
@@ -205,6 +209,7 @@ Partial Public Class FPDCLASSjH30
             ' the inner exception.
             Throw New Exception("DJOY07021F03 " + ex.Message, ex)
         Finally
+            If EXTRCSBSR IsNot Nothing Then EXTRCSBSR.Dispose()
             If Not EXTRCTSR Is Nothing Then
                 EXTRCTSR.Dispose()
             End If

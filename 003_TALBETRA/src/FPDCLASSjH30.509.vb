@@ -193,6 +193,7 @@ Partial Public Class FPDCLASSjH30
                                     " AND t6.DIV=06+16"
                     ' A new detail reader is taken for every aggregate row, and the variable is
                     ' reassigned on each pass.
+                    If myReader2 IsNot Nothing Then myReader2.Dispose()
                     myReader2 = dbj.ExecuteSql2(w_Sql)
 
 
@@ -624,7 +625,8 @@ Partial Public Class FPDCLASSjH30
             ' inner exception. This lets the caller tell which builder failed.
             Throw New Exception("DJOY07021F04 " & ex.Message, ex)
         Finally
-            ' Only the aggregate reader is disposed here.
+            If myReader2 IsNot Nothing Then myReader2.Dispose()
+            ' The readers are disposed here.
             If IsNothing(myReader) = False Then
                 myReader.Dispose()
             End If

@@ -172,6 +172,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' One extra query runs per outer row, so the total grows with years times
                     ' insurers.
+                    If rsdj2 IsNot Nothing Then rsdj2.Dispose()
                     rsdj2 = dbj.ExecuteSql2(FukuSQL)
                     ' MapDIM(60) gives indices 0 to 60, and only 0 to 59 are filled. Slot = (DIV -
                     ' 24) * 10 + column position, with J0001 at 0 and J0011 to J0019 at 1 to 9.
@@ -450,6 +451,7 @@ Partial Public Class FPDCLASSjH30
             ' InnerException.
             Throw New Exception("DJOY07021F05 " + ex.Message, ex)
         Finally
+            If rsdj2 IsNot Nothing Then rsdj2.Dispose()
             ' Finally closes the outer reader on both success and failure.
             If (Not rsdj1 Is Nothing) Then rsdj1.Dispose()
         End Try

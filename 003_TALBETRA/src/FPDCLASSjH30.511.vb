@@ -67,6 +67,7 @@ Partial Public Class FPDCLASSjH30
                                    & " WHERE " _
                                    & " t1.NENDO='" & 年度.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & odrF("tb1_TCD") & " AND t1.HCD=" & odrF("tb1_HCD")
 
+                    If odrF2 IsNot Nothing Then odrF2.Dispose()
                     odrF2 = dbj.ExecuteSql2(strSQL2)
 
                     Dim K2501 As String = ""
@@ -179,6 +180,7 @@ Partial Public Class FPDCLASSjH30
             ' as the inner exception.
             Throw New Exception("DJOY07021F06 " & ex.Message, ex)
         Finally
+            If odrF2 IsNot Nothing Then odrF2.Dispose()
             If odrF IsNot Nothing Then
                 odrF.Dispose()
             End If

@@ -66,8 +66,12 @@ Partial Public Class FPDCLASSjH30
                     " AND t4.DIV=04+31" & _
                     " AND t5.DIV=05+31" & _
                     " AND t6.DIV=06+31"
+                    If OdrINP2 IsNot Nothing Then OdrINP2.Dispose()
                     OdrINP2 = dbj.ExecuteSql2(SqlSt2)
                     Dim ret(54) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        ret(k) = "0"
+                    Next
                     If OdrINP2.HasRows = True AndAlso OdrINP2.Read() Then
                         If IsDBNull(OdrINP2("t1_J0001")) = False Then ret(0) = OdrINP2("t1_J0001")
                         If IsDBNull(OdrINP2("t1_J0011")) = False Then ret(1) = OdrINP2("t1_J0011")
@@ -263,6 +267,7 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             Throw New Exception("DJOY07021F07 " & ex.Message, ex)
         Finally
+            If OdrINP2 IsNot Nothing Then OdrINP2.Dispose()
             If OdrINP IsNot Nothing Then
                 OdrINP.Dispose()
             End If

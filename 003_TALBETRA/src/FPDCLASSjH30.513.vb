@@ -115,6 +115,7 @@ Partial Public Class FPDCLASSjH30
                     ' Sub-record k has DIV = k + 38, so the six rows are DIV 39 to 44. The main
                     ' row uses DIV 38.
                     wkSQL = wkSQL & " AND t1.DIV=01+38 AND t2.DIV=02+38 AND t3.DIV=03+38 AND t4.DIV=04+38 AND t5.DIV=05+38 AND t6.DIV=06+38"
+                    If rs2 IsNot Nothing Then rs2.Dispose()
                     rs2 = dbj.ExecuteSql2(wkSQL)
                     ' ary(54) has 55 slots, of which indices 0 to 53 are used.
                     Dim ary(54) As String
@@ -354,6 +355,7 @@ Partial Public Class FPDCLASSjH30
             ' message.
             Throw New Exception("DJOY07021F08 " & ex.Message, ex)
         Finally
+            If rs2 IsNot Nothing Then rs2.Dispose()
             ' rs1 is Nothing when the first query itself throws.
             If (rs1 IsNot Nothing) Then
                 rs1.Dispose()

@@ -75,6 +75,7 @@ Partial Public Class FPDCLASSjH30
                     & " AND t1.TCD=" & r9("tb1_TCD") _
                     & " AND t1.HCD=" & r9("tb1_HCD")
 
+                    If r9R IsNot Nothing Then r9R.Dispose()
                     r9R = dbj.ExecuteSql2(sqlstr9R)            'SQLステートメントの実行
 
 
@@ -171,6 +172,7 @@ Partial Public Class FPDCLASSjH30
             ' the inner exception.
             Throw New Exception("DJOY07021F09 " & ex.Message, ex)
         Finally
+            If r9R IsNot Nothing Then r9R.Dispose()
             If r9 IsNot Nothing Then r9.Dispose()
         End Try
         ' The result is True whenever no exception is thrown, including when no rows match.

@@ -105,8 +105,9 @@ Partial Public Class FPDCLASSjH30
                     ' adds 01+46 … 06+46 itself. So t1…t6 are categories 1 to 6 of the same year,
                     ' prefecture and insurer as the DIV 46 main row. This is an inner join, so no
                     ' row comes back unless all six category rows exist. In that case every ARY
-                    ' element stays Nothing.
+                    ' element keeps its start value ("0" for the amounts).
                     SQLSTR2 = SQLSTR2 + " AND t1.DIV=01+46 AND t2.DIV=02+46 AND t3.DIV=03+46 AND t4.DIV=04+46 AND t5.DIV=05+46 AND t6.DIV=06+46"
+                    If SUBDR IsNot Nothing Then SUBDR.Dispose()
                     SUBDR = dbj.ExecuteSql2(SQLSTR2)                    'SQL実行
 
 
@@ -473,6 +474,7 @@ Partial Public Class FPDCLASSjH30
             ' underlying error.
             Throw New Exception("DJOY07021F10 " + ex.Message, ex)      '呼出もとにエラーを戻す
         Finally
+            If SUBDR IsNot Nothing Then SUBDR.Dispose()
             ' The main reader is disposed whether the loop ends normally or by an exception.
             If MAINDR IsNot Nothing Then
                 MAINDR.Dispose()                                        'データリーダークラス開放

@@ -90,6 +90,7 @@ Partial Public Class FPDCLASSjH30
                     ' category each. The main record chosen by the outer query is DIV 53.
                     SQLstmp2 += " AND t1.DIV=01+53 AND t2.DIV=02+53 AND t3.DIV=03+53 AND t4.DIV=04+53 AND t5.DIV=05+53 AND t6.DIV=06+53"
 
+                    If rs3被 IsNot Nothing Then rs3被.Dispose()
                     rs3被 = dbj.ExecuteSql2(SQLstmp2)
 
                     ' There are fifty-five slots (0 to 54), and 0 to 53 are filled. Category k (t1
@@ -534,6 +535,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY07021F11 " + ex.Message, ex)
 
         Finally
+            If rs3被 IsNot Nothing Then rs3被.Dispose()
             If rs1被 IsNot Nothing Then
                 rs1被.Dispose()
             End If

@@ -131,6 +131,7 @@ STEP1_5:
                     ' DIV rows exist.
                     strSql2 &= " AND t1.DIV=01+1 AND t2.DIV=02+1 AND t3.DIV=03+1 AND t4.DIV=04+1 AND t5.DIV=05+1 AND t6.DIV=06+1"
 
+                    If dtJISY08F22F IsNot Nothing Then dtJISY08F22F.Dispose()
                     dtJISY08F22F = dbj.ExecuteSql2(strSql2)
 
                     '計算用初期化
@@ -341,6 +342,7 @@ STEP1_5:
                               " AND t1.TCD=" & dtJISY08F21F("tb1_TCD") &
                               " AND t1.HCD=" & dtJISY08F21F("tb1_HCD")
 
+                    If dtJISY08F22F IsNot Nothing Then dtJISY08F22F.Dispose()
                     dtJISY08F22F = dbj.ExecuteSql2(strSql2)
 
                     '９．再審査等の状況
@@ -572,6 +574,7 @@ STEP5:
             Throw New System.Exception("DJOY07021FZ01 " & ex.Message, ex)
 
         Finally
+            If dtJISY08F22F IsNot Nothing Then dtJISY08F22F.Dispose()
 STEP6:
 
             ' The outer reader is disposed on both the normal path and the exception path.

@@ -129,6 +129,7 @@ Partial Public Class FPDCLASSjH30
                     ' = 14. The outer query reads DIV 8 for the same key.
                     SQLtxt2 += " AND t1.DIV=01+8 AND t2.DIV=02+8 AND t3.DIV=03+8 AND t4.DIV=04+8 AND t5.DIV=05+8 AND t6.DIV=06+8"
 
+                    If SS02M IsNot Nothing Then SS02M.Dispose()
                     SS02M = dbj.ExecuteSql2(SQLtxt2)
                     ' Slots 0–59 are filled ten per alias in the SELECT order J0001, J0011–J0019.
                     ' Alias tN uses 10(N−1) to 10(N−1)+9, so t3_J0014 lands in 24. A DBNull
@@ -423,6 +424,7 @@ Partial Public Class FPDCLASSjH30
             ' the inner exception; Exit1 is not reached on this path.
             Throw New Exception("DJOY07021FZ02 " & ex.Message, ex)
         Finally
+            If SS02M IsNot Nothing Then SS02M.Dispose()
             ' Runs on success and on failure alike.
             If SS01M IsNot Nothing Then
                 SS01M.Dispose()

@@ -75,6 +75,7 @@ Partial Public Class FPDCLASSjH30
                     ' same year, prefecture and insurer as the current row.
                     myCount = myCount + " WHERE  t1.NENDO='" + w年度.ToString("yyyy/MM/dd") + "' AND t1.TCD=" & drSelection("tb1_TCD") & " AND t1.HCD=" & drSelection("tb1_HCD")
 
+                    If drCount IsNot Nothing Then drCount.Dispose()
                     drCount = dbj.ExecuteSql2(myCount)
 
                     ' Slots 0 to 7 take the eight count columns. A slot keeps "0" when its
@@ -158,6 +159,7 @@ Partial Public Class FPDCLASSjH30
             ' Keeps the original exception as the inner exception and prefixes the method name.
             Throw New Exception("DJOY07021FZ03 " + ex.Message, ex)
         Finally
+            If drCount IsNot Nothing Then drCount.Dispose()
             If drSelection IsNot Nothing Then drSelection.Dispose()
         End Try
 

@@ -200,6 +200,7 @@ Partial Public Class FPDCLASSjH30
                     ' sits at 16 plus its number, so t1 to t6 read DIV 17 to 22. t1 feeds the （一般）
                     ' fields and t6 the （死亡その他） fields.
                     mySQL_S = mySQL_S & " AND t1.DIV=01+16 AND t2.DIV=02+16 AND t3.DIV=03+16 AND t4.DIV=04+16 AND t5.DIV=05+16 AND t6.DIV=06+16"
+                    If joy7_myconn_S IsNot Nothing Then joy7_myconn_S.Dispose()
                     joy7_myconn_S = dbj.ExecuteSql2(mySQL_S)
 
                     ' strj(60) has 61 slots, of which only 0 to 59 are filled. Slot = (category -
@@ -634,6 +635,7 @@ Partial Public Class FPDCLASSjH30
             ' InnerException.
             Throw New Exception("DJOY07021FZ04 " & ex.Message, ex)
         Finally
+            If joy7_myconn_S IsNot Nothing Then joy7_myconn_S.Dispose()
             ' If the query call throws, joy7_myconn was never assigned and is still Nothing.
             If joy7_myconn IsNot Nothing Then
                 joy7_myconn.Dispose()

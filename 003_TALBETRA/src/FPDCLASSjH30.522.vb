@@ -206,6 +206,7 @@ Partial Public Class FPDCLASSjH30
                     strSQL2 = strSQL2 & " AND t6.DIV=" & "06+23"
 
                     ' A new reader is opened for each outer row.
+                    If iRecs2 IsNot Nothing Then iRecs2.Dispose()
                     iRecs2 = dbj.ExecuteSql2(strSQL2)
 
                     ' Declared with upper bound 60, so the array holds 61 entries, but only 0 to
@@ -494,6 +495,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY07021FZ05 " & ex.Message, ex)
 
         Finally
+            If iRecs2 IsNot Nothing Then iRecs2.Dispose()
 
             ' Runs whether the loop finished or failed, so the outer reader is released either
             ' way.

@@ -89,6 +89,7 @@ Partial Public Class FPDCLASSjH30
                     ' its first row is read.
                     WHERE_Renamed = WHERE_Renamed & " WHERE  t1.NENDO='" & g年度.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & RS("tb1_TCD") & " AND t1.HCD=" & RS("tb1_HCD")
 
+                    If RS2 IsNot Nothing Then RS2.Dispose()
                     RS2 = dbj.ExecuteSql2(WHERE_Renamed)
 
                     Dim dbFields(8) As String
@@ -191,6 +192,7 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             Throw New Exception("DJOY07021FZ06 " & ex.Message, ex)
         Finally
+            If RS2 IsNot Nothing Then RS2.Dispose()
             ''復旧
             If RS IsNot Nothing Then RS.Dispose()
         End Try

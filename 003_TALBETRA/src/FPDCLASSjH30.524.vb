@@ -226,6 +226,7 @@ Partial Public Class FPDCLASSjH30
                                 " AND t6.DIV=06+31"
                     ' One extra query runs for every outer row, inside the outer loop while AD is
                     ' still being read.
+                    If Rs IsNot Nothing Then Rs.Dispose()
                     Rs = dbj.ExecuteSql2(SQLSUM)
                     ' Slot index = (table number - 1) * 9 + column position, with columns in the
                     ' order J0001, J0011 to J0015, J0017 to J0019. So t3.J0012 lands in 2*9 + 2 =
@@ -534,6 +535,7 @@ Partial Public Class FPDCLASSjH30
             ' the inner exception.
             Throw New Exception("DJOY07021FZ07 " & ex.Message, ex)
         Finally
+            If Rs IsNot Nothing Then Rs.Dispose()
             ' AD can still be Nothing if ExecuteSql2 threw before assigning it.
             If AD IsNot Nothing Then AD.Dispose()
         End Try

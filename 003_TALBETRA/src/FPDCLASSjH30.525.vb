@@ -171,6 +171,7 @@ Partial Public Class FPDCLASSjH30
                     " AND t5.DIV=05+38" & _
                     " AND t6.DIV=06+38"
 
+                    If rs2 IsNot Nothing Then rs2.Dispose()
                     rs2 = dbj.ExecuteSql2(sql1)
 
                     ' This array holds 55 entries, indexes 0 to 54. Section k (1 to 6) fills
@@ -533,6 +534,7 @@ Partial Public Class FPDCLASSjH30
             ' is kept as InnerException.
             Throw New Exception("DJOY07021FZ08 " & ex.Message, ex)
         Finally
+            If rs2 IsNot Nothing Then rs2.Dispose()
             If rs IsNot Nothing Then
                 rs.Dispose()
             End If

@@ -122,6 +122,7 @@ Partial Public Class FPDCLASSjH30
                           " t1.NENDO" & "='" & strW0X0.ToString("yyyy/MM/dd") & "'" & " AND " & _
                           "t1.TCD" & "=" & JICSQL07.Item("tb1_TCD") & " AND " & _
                           "t1.HCD" & "=" & JICSQL07.Item("tb1_HCD")
+                    If reader IsNot Nothing Then reader.Dispose()
                     reader = dbj.ExecuteSql2(strSQL2)
 
                     ' All elements start as Nothing, and a NULL column leaves its slot as Nothing.
@@ -282,7 +283,8 @@ Partial Public Class FPDCLASSjH30
             ' the inner exception.
             Throw New Exception("DJOY07021FZ09 " & ex.Message, ex)
         Finally
-            ' Only the outer reader is disposed here, whether or not an exception occurred.
+            If reader IsNot Nothing Then reader.Dispose()
+            ' The readers are disposed here, whether or not an exception occurred.
             If JICSQL07 IsNot Nothing Then JICSQL07.Dispose()
         End Try
 

@@ -105,6 +105,7 @@ Partial Public Class FPDCLASSjH30
                     strSQL2 = strSQL2 & " AND t1.DIV=01+46 AND t2.DIV=02+46 AND t3.DIV=03+46 AND t4.DIV=04+46 AND t5.DIV=05+46 AND t6.DIV=06+46"
 
                     '   SQL文実行
+                    If objReader2 IsNot Nothing Then objReader2.Dispose()
                     objReader2 = CType(dbj, Object).ExecuteSql2(strSQL2)
 
                     '   項目初期化
@@ -358,6 +359,7 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             Throw New Exception("DJOY07021FZ10 " & ex.Message, ex)
         Finally
+            If objReader2 IsNot Nothing Then objReader2.Dispose()
             ' Disposes the main reader whether the loop finishes or throws.
             If objReader IsNot Nothing Then
                 objReader.Dispose()

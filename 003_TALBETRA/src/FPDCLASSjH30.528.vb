@@ -93,6 +93,7 @@ Partial Public Class FPDCLASSjH30
                     ' read by the outer query. t1 to t6 are those breakdowns in order, and if any
                     ' one of them is missing the join returns no row.
                     SelectSql2 &= " AND t1.DIV=01+53 AND t2.DIV=02+53 AND t3.DIV=03+53 AND t4.DIV=04+53 AND t5.DIV=05+53 AND t6.DIV=06+53"
+                    If rs2 IsNot Nothing Then rs2.Dispose()
                     rs2 = dbj.ExecuteSql2(SelectSql2)
                     ' DATA holds nine columns per breakdown, always in the order J0001, J0011,
                     ' J0012, J0013, J0014, J0015, J0017, J0018, J0019, so breakdown n starts at 9
@@ -308,6 +309,7 @@ Partial Public Class FPDCLASSjH30
             ' InnerException.
             Throw New Exception("DJOY07021FZ11 " & ex.Message, ex)
         Finally
+            If rs2 IsNot Nothing Then rs2.Dispose()
             If rs IsNot Nothing Then rs.Dispose()
         End Try
         ' True is returned whenever the loop finishes, including when no row matched. Failures

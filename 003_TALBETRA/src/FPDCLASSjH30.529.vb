@@ -201,6 +201,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY07021FZ12 " + ex.Message, ex)
 
         Finally
+            If dc2 IsNot Nothing Then dc2.Dispose()
             If dc IsNot Nothing Then dc.Dispose()
         End Try
 

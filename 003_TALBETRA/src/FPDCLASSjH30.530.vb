@@ -243,6 +243,7 @@ Partial Public Class FPDCLASSjH30
             ' inner exception.
             Throw New Exception("DJOY07021FZ13 " + ex.Message, ex)
         Finally
+            If r出力データ IsNot Nothing Then r出力データ.Dispose()
             ' This runs on failure as well as on success. When there were no rows, the empty file
             ' created by the StreamWriter is removed. The existence check covers the case where
             ' the file was never created.

@@ -200,6 +200,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' The same reader variable is reused for each detail query and for the
                     ' JISY08KF722 query that follows.
+                    If dr1 IsNot Nothing Then dr1.Dispose()
                     dr1 = dbj.ExecuteSql2(strSQL1)
 
                     Dim Tp0001 As String
@@ -425,6 +426,7 @@ Partial Public Class FPDCLASSjH30
                     strSQL1 = strSQL1 & " WHERE " & _
                             " t1.NENDO='" & gNENDO.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & dr.Item("tb1_TCD") & " AND t1.HCD=" & dr.Item("tb1_HCD") & " AND t1.KBN   = '" & dr.Item("tb1_KBN") & "'"
 
+                    If dr1 IsNot Nothing Then dr1.Dispose()
                     dr1 = dbj.ExecuteSql2(strSQL1)
 
                     ' This re-sizes strT and clears it, so the extra value can never pick up a
@@ -644,6 +646,7 @@ Partial Public Class FPDCLASSjH30
             ' OUTCNT still hold the records written before the failure.
             Throw New Exception("DJOY070221F01 " & ex.Message, ex)
         Finally
+            If dr1 IsNot Nothing Then dr1.Dispose()
             If Not dr Is Nothing Then
                 dr.Dispose()
             End If

@@ -105,6 +105,7 @@ Partial Public Class FPDCLASSjH30
                     ' DIV 8.
                     vntWK = vntWK & " AND t1.DIV=1+8"
 
+                    If odbc_reader2 IsNot Nothing Then odbc_reader2.Dispose()
                     odbc_reader2 = dbj.ExecuteSql2(vntWK)
 
 
@@ -156,6 +157,7 @@ Partial Public Class FPDCLASSjH30
                     vntWK = vntWK & " FROM JISY08KF722 As t1"
                     vntWK = vntWK & " WHERE " & " t1.NENDO='" & NENDO.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & odbc_reader1("tb1_TCD") & " AND t1.HCD=" & odbc_reader1("tb1_HCD") & " AND t1.KBN   = '" & odbc_reader1("tb1_KBN") & "'"
 
+                    If odbc_reader2 IsNot Nothing Then odbc_reader2.Dispose()
                     odbc_reader2 = dbj.ExecuteSql2(vntWK)
 
 
@@ -286,6 +288,7 @@ Partial Public Class FPDCLASSjH30
             ' the inner exception.
             Throw New Exception("DJOY070221F02 " & ex.Message, ex)
         Finally
+            If odbc_reader2 IsNot Nothing Then odbc_reader2.Dispose()
             ' This runs on both success and error, so reader1 is released either way.
             If Not odbc_reader1 Is Nothing Then
                 odbc_reader1.Dispose()

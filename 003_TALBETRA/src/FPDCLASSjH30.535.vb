@@ -90,6 +90,7 @@ Partial Public Class FPDCLASSjH30
                     ' The follow-up figures are the DIV=18 row in the same table that has the same
                     ' year, TCD, HCD and KBN as the current DIV=17 row.
                     sqlstr2 = sqlstr2 & " AND t1.DIV=1+17"
+                    If READDR2 IsNot Nothing Then READDR2.Dispose()
                     READDR2 = dbj.ExecuteSql2(sqlstr2)
                     Dim t_J0001 As String = Nothing
                     Dim t_J0011 As String = Nothing
@@ -140,6 +141,7 @@ Partial Public Class FPDCLASSjH30
                     sqlstr2 = sqlstr2 & " FROM JISY08KF722 As t1"
                     sqlstr2 = sqlstr2 & " WHERE " _
                               & " t1.NENDO='" & NNDO_Buf.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & READDR1("tb1_TCD") & " AND t1.HCD=" & READDR1("tb1_HCD") & " AND t1.KBN   = '" & READDR1("tb1_KBN") & "'"
+                    If READDR2 IsNot Nothing Then READDR2.Dispose()
                     READDR2 = dbj.ExecuteSql2(sqlstr2)
                     Dim t_J2501 As String = Nothing
                     Dim t_J2502 As String = Nothing
@@ -261,6 +263,7 @@ Partial Public Class FPDCLASSjH30
             ' kept as the inner exception.
             Throw New Exception("DJOY070221F04 " + ex.Message, ex)
         Finally
+            If READDR2 IsNot Nothing Then READDR2.Dispose()
             ' Runs on both success and failure, so the main reader is released even when the
             ' wrapped exception propagates.
             If READDR1 IsNot Nothing Then

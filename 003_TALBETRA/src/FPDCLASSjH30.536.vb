@@ -89,8 +89,9 @@ Partial Public Class FPDCLASSjH30
                     ' through t6 read DIV 20 through 25, while the overall row read by the first
                     ' query has DIV 19. The six self-joins are inner joins, so if any one of the
                     ' six sub-item rows is missing for this year, insurer and KBN, no row comes
-                    ' back and every slot of jisyaKmk stays Nothing.
+                    ' back and every slot of jisyaKmk keeps its start value ("0" for the amounts).
                     cmdText2 = cmdText2 & " AND t1.DIV=01+19 AND t2.DIV=02+19 AND t3.DIV=03+19 AND t4.DIV=04+19 AND t5.DIV=05+19 AND t6.DIV=06+19"
+                    If jisyaTable2 IsNot Nothing Then jisyaTable2.Dispose()
                     jisyaTable2 = dbj.ExecuteSql2(cmdText2)
                     ' This gives 55 slots, 0 to 54, and only 0 to 53 are filled. The slot is
                     ' (sub-item - 1) * 9 + column position, with J0001, J0011 to J0015 and J0017
@@ -414,8 +415,9 @@ Partial Public Class FPDCLASSjH30
             ' formatting can still be traced.
             Throw New Exception("DJOY070221F05 " & ex.Message, ex)
         Finally
-            ' Only the outer reader is disposed here. Its rows are consumed inside the loop, so it
-            ' must stay open until the loop has finished.
+            If jisyaTable2 IsNot Nothing Then jisyaTable2.Dispose()
+            ' The readers are disposed here. The outer reader's rows are consumed inside the
+            ' loop, so it must stay open until the loop has finished.
             If jisyaTable1 IsNot Nothing Then jisyaTable1.Dispose()
         End Try
         DJOY070221F05 = True

@@ -251,6 +251,7 @@ Partial Public Class FPDCLASSjH30
             ' inner exception.
             Throw New Exception("DJOY070221F06 " & ex.Message, ex)
         Finally
+            If wRs2 IsNot Nothing Then wRs2.Dispose()
             If wRs1 IsNot Nothing Then wRs1.Dispose()
         End Try
 

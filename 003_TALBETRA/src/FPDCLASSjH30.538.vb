@@ -141,6 +141,7 @@ Partial Public Class FPDCLASSjH30
                         "t1.DIV=01+28 AND t2.DIV=02+28 AND t3.DIV=03+28 AND t4.DIV=04+28 AND t5.DIV=05+28 AND t6.DIV=06+28"
 
                     '読込み
+                    If dbReader2 IsNot Nothing Then dbReader2.Dispose()
                     dbReader2 = dbj.ExecuteSql2(strSQL2)
 
                     ' Slots 0 to 53 hold group g field k at g*9+k. For example, t3_J0013 goes
@@ -534,6 +535,7 @@ Partial Public Class FPDCLASSjH30
             ' prefixed with the function name.
             Throw New Exception("DJOY070221F07 " & ex.Message, ex)
         Finally
+            If dbReader2 IsNot Nothing Then dbReader2.Dispose()
             ' dbReader1 may still be Nothing if the first query throws, so it is checked
             ' before Dispose.
             If dbReader1 IsNot Nothing Then

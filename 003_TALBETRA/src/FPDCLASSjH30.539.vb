@@ -96,6 +96,7 @@ Partial Public Class FPDCLASSjH30
                     ' 1+35 is 36. The companion figures for the same year, prefecture, insurer and
                     ' KBN are stored under DIV 36, while the main query reads DIV 35.
                     SQLJS2 = SQLJS2 & " AND t1.DIV=1+35"
+                    If rs2 IsNot Nothing Then rs2.Dispose()
                     rs2 = dbj.ExecuteSql2(SQLJS2)
                     If rs2.HasRows = True AndAlso rs2.Read() Then
                         If Not IsDBNull(rs2("t1_J0001")) Then
@@ -135,6 +136,7 @@ Partial Public Class FPDCLASSjH30
                         & " t1.NENDO='" & gNEN.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & rs("tb1_TCD") _
                         & " AND t1.HCD=" & rs("tb1_HCD") _
                         & " AND t1.KBN   = '" & rs("tb1_KBN") & "'"
+                    If rs2 IsNot Nothing Then rs2.Dispose()
                     rs2 = dbj.ExecuteSql2(SQLJS2)
                     If rs2.HasRows = True AndAlso rs2.Read() Then
                         If Not IsDBNull(rs2("t1_J4501")) Then
@@ -242,6 +244,7 @@ Partial Public Class FPDCLASSjH30
             ' inner exception.
             Throw New Exception("DJOY070221F08 " & ex.Message, ex)
         Finally
+            If rs2 IsNot Nothing Then rs2.Dispose()
             ' Runs even when formatting throws part way through the rows.
             If rs IsNot Nothing Then
                 rs.Dispose()

@@ -143,6 +143,7 @@ Partial Public Class FPDCLASSjH30
             ' The original exception is kept as the inner exception.
             Throw New Exception("DJOY070221F09 " & ex.Message, ex)
         Finally
+            If swB IsNot Nothing Then swB.Dispose()
 
             ' This runs even after an error. With OUTCNT = -1 there are no rows, so the file
             ' the writer created is removed instead of being left empty.

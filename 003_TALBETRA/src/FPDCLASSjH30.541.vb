@@ -149,6 +149,7 @@ Partial Public Class FPDCLASSjH30
                     ' DIV 1. If any one of the six rows is absent, the inner join returns no row
                     ' and every JISY amount entry keeps "0".
                     strSQL1 += " AND t1.DIV=01+1" & " AND t2.DIV=02+1" & " AND t3.DIV=03+1" & " AND t4.DIV=04+1" & " AND t5.DIV=05+1" & " AND t6.DIV=06+1"
+                    If rdc1 IsNot Nothing Then rdc1.Dispose()
                     rdc1 = dbj.ExecuteSql2(strSQL1)
 
                     ' Sixty values are stored in six blocks of ten. Block k (t1 = 0) starts at
@@ -237,6 +238,7 @@ Partial Public Class FPDCLASSjH30
                     ' with no DIV condition.
                     strSQL1 = strSQL1 & " WHERE " &
                                " t1.NENDO='" & WORK_DATE.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & rdc("tb1_TCD") & " AND t1.HCD=" & rdc("tb1_HCD")
+                    If rdc1 IsNot Nothing Then rdc1.Dispose()
                     rdc1 = dbj.ExecuteSql2(strSQL1)
 
                     Dim JISY2(1) As String
@@ -434,6 +436,7 @@ Partial Public Class FPDCLASSjH30
             ' the inner exception.
             Throw New Exception("DJOY07022F01 " & ex.Message, ex)
         Finally
+            If rdc1 IsNot Nothing Then rdc1.Dispose()
             ' This runs whether the loop finishes or throws.
             If rdc IsNot Nothing Then
                 rdc.Dispose()

@@ -89,6 +89,7 @@ Partial Public Class FPDCLASSjH30
                     SqlState2 = SqlState2 & " WHERE  t1.NENDO='" & s年度.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & objCMD1("tb1_TCD") & " AND t1.HCD=" & objCMD1("tb1_HCD")
                     SqlState2 = SqlState2 & " AND t1.DIV=1+8"
 
+                    If objCMD2 IsNot Nothing Then objCMD2.Dispose()
                     objCMD2 = dbj.ExecuteSql2(SqlState2)
 
                     ' Has eleven slots, 0 to 10, and only 0 to 9 are filled. A NULL amount, or no
@@ -136,6 +137,7 @@ Partial Public Class FPDCLASSjH30
                     SqlState2 = SqlState2 & " FROM JISY08F22C As t1"
                     SqlState2 = SqlState2 & " WHERE  t1.NENDO='" & s年度.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & objCMD1("tb1_TCD") & " AND t1.HCD=" & objCMD1("tb1_HCD")
 
+                    If objCMD2 IsNot Nothing Then objCMD2.Dispose()
                     objCMD2 = dbj.ExecuteSql2(SqlState2)
 
                     ' Has nine slots, 0 to 8. Slot 6 holds J1508 because J1507 is not selected.
@@ -280,6 +282,7 @@ Partial Public Class FPDCLASSjH30
             ' Prefixes the function name and keeps the original error as InnerException.
             Throw New Exception("DJOY07022F02 " & ex.Message, ex)
         Finally
+            If objCMD2 IsNot Nothing Then objCMD2.Dispose()
             ' The outer reader is released even when a row throws partway through.
             If objCMD1 IsNot Nothing Then
                 objCMD1.Dispose()

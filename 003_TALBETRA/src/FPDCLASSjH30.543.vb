@@ -97,6 +97,7 @@ Partial Public Class FPDCLASSjH30
                     ' DIV n+10, whereas the header row has DIV 10.
                     SQLWRK = SQLWRK & " AND t1.DIV=01+10 AND t2.DIV=02+10 AND t3.DIV=03+10 AND t4.DIV=04+10 AND t5.DIV=05+10 AND t6.DIV=06+10"
 
+                    If RT IsNot Nothing Then RT.Dispose()
                     RT = dbj.ExecuteSql2(SQLWRK)
 
                     ' Declared inside the loop, so the array is new for every header row and
@@ -448,6 +449,7 @@ Partial Public Class FPDCLASSjH30
             ' the inner exception.
             Throw New Exception("DJOY07022F03 " & ex.Message, ex)
         Finally
+            If RT IsNot Nothing Then RT.Dispose()
 
             ' RS is still Nothing if the header query itself failed, hence the check.
             If Not (RS Is Nothing) Then

@@ -101,6 +101,7 @@ Partial Public Class FPDCLASSjH30
                     ' 1+17 evaluates to 18. This reads the DIV 18 row for the same year,
                     ' prefecture and insurer, which feeds fields 48 and 86 to 94.
                     sqlstro = sqlstro & " AND t1.DIV=1+17"
+                    If odbr2 IsNot Nothing Then odbr2.Dispose()
                     odbr2 = dbj.ExecuteSql2(sqlstro)
 
                     Dim tb1_DATA(10) As String
@@ -124,6 +125,7 @@ Partial Public Class FPDCLASSjH30
                     sqlstro = sqlstro & "SELECT t1.J2501 As t1_J2501,t1.J2502 As t1_J2502,t1.J2503 As t1_J2503,t1.J2504 As t1_J2504,t1.J2505 As t1_J2505,t1.J2506 As t1_J2506,t1.J2508 As t1_J2508,t1.J2509 As t1_J2509"
                     sqlstro = sqlstro & " FROM JISY08F22C As t1"
                     sqlstro = sqlstro & " WHERE  t1.NENDO='" & ODATE.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & odbr("tb1_TCD") & " AND t1.HCD=" & odbr("tb1_HCD")
+                    If odbr2 IsNot Nothing Then odbr2.Dispose()
                     odbr2 = dbj.ExecuteSql2(sqlstro)
                     'XXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXX 
                     Dim tb2_DATA(8) As String
@@ -256,7 +258,8 @@ Partial Public Class FPDCLASSjH30
             ' inner one.
             Throw New Exception("DJOY07022F04 " & ex.Message, ex)
         Finally
-            ' Only the main reader is disposed here.
+            If odbr2 IsNot Nothing Then odbr2.Dispose()
+            ' The readers are disposed here.
             If odbr IsNot Nothing Then
                 odbr.Dispose()
             End If

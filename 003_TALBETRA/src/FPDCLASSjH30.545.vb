@@ -439,6 +439,7 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             Throw New Exception("DJOY07022F05 " & ex.Message, ex)
         Finally
+            If MyReader2 IsNot Nothing Then MyReader2.Dispose()
             If MyReader IsNot Nothing Then
                 MyReader.Dispose()
             End If

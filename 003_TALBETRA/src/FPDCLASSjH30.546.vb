@@ -59,6 +59,7 @@ Partial Public Class FPDCLASSjH30
                     ' The related-year figures come from the same table and keys, but with DIV 27
                     ' instead of 26.
                     strSQL2 &= " AND t1.DIV=1+26"
+                    If sdr2 IsNot Nothing Then sdr2.Dispose()
                     sdr2 = dbj.ExecuteSql2(strSQL2)
                     ' Ten slots are declared; indices 0..8 are used.
                     Dim arr21C(9) As String
@@ -100,8 +101,12 @@ Partial Public Class FPDCLASSjH30
                     ' qualifies.
                     strSQL2 &= " FROM JISY08F22C As t1"
                     strSQL2 &= " WHERE  t1.NENDO='" & nendo.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & sdr("tb1_TCD") & " AND t1.HCD=" & sdr("tb1_HCD")
+                    If sdr2 IsNot Nothing Then sdr2.Dispose()
                     sdr2 = dbj.ExecuteSql2(strSQL2)
                     Dim arr22C(7) As String
+                    For k As Integer = 0 To 6
+                        arr22C(k) = "0"
+                    Next
                     If sdr2.HasRows AndAlso sdr2.Read() Then
                         If Not IsDBNull(sdr2("t1_J3501")) Then
                             arr22C(0) = CStr(sdr2("t1_J3501"))
@@ -209,6 +214,7 @@ Partial Public Class FPDCLASSjH30
             ' available as InnerException.
             Throw New Exception("DJOY07022F06 " & ex.Message, ex)
         Finally
+            If sdr2 IsNot Nothing Then sdr2.Dispose()
             If sdr IsNot Nothing Then
                 sdr.Dispose()
             End If

@@ -63,6 +63,7 @@ Partial Public Class FPDCLASSjH30
                 SQL2 = SQL2 & " FROM JISY08F21C As t1" & ",JISY08F21C As t2" & ",JISY08F21C As t3" & ",JISY08F21C As t4" & ",JISY08F21C As t5" & ",JISY08F21C As t6"
                 SQL2 = SQL2 & " WHERE t1.NENDO = t2.NENDO AND t1.TCD   = t2.TCD AND t1.HCD   = t2.HCD" & " AND t1.NENDO = t3.NENDO AND t1.TCD   = t3.TCD AND t1.HCD   = t3.HCD" & " AND t1.NENDO = t4.NENDO AND t1.TCD   = t4.TCD AND t1.HCD   = t4.HCD" & " AND t1.NENDO = t5.NENDO AND t1.TCD   = t5.TCD AND t1.HCD   = t5.HCD" & " AND t1.NENDO = t6.NENDO AND t1.TCD   = t6.TCD AND t1.HCD   = t6.HCD" & " AND  t1.NENDO='" & YY.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & Rs.Item("tb1_TCD") & " AND t1.HCD=" & Rs.Item("tb1_HCD")
                 SQL2 = SQL2 & " AND t1.DIV=01+28 AND t2.DIV=02+28 AND t3.DIV=03+28 AND t4.DIV=04+28 AND t5.DIV=05+28 AND t6.DIV=06+28"
+                If Rs2 IsNot Nothing Then Rs2.Dispose()
                 Rs2 = dbj.ExecuteSql2(SQL2)
 
                 Dim strs(54) As String
@@ -293,6 +294,7 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             Throw New Exception("DJOY07022F07 " & ex.Message, ex)
         Finally
+            If Rs2 IsNot Nothing Then Rs2.Dispose()
             If Rs IsNot Nothing Then Rs.Dispose()
         End Try
         DJOY07022F07 = True

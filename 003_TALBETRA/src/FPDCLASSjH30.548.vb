@@ -64,6 +64,7 @@ Partial Public Class FPDCLASSjH30
                                 " AND t1.TCD=" & mySqlDR1("tb1_TCD") & _
                                 " AND t1.HCD=" & mySqlDR1("tb1_HCD") & _
                                 " AND t1.DIV=1+35"
+                    If mySqlDR2 IsNot Nothing Then mySqlDR2.Dispose()
                     mySqlDR2 = dbj.ExecuteSql2(SQL_TEXT)
                     Dim w_t1(9) As String
                     For k As Integer = 0 To 8
@@ -88,6 +89,7 @@ Partial Public Class FPDCLASSjH30
                                 " t1.NENDO='" & r1_date.ToString("yyyy/MM/dd") & "'" & _
                                 " AND t1.TCD=" & mySqlDR1("tb1_TCD") & _
                                 " AND t1.HCD=" & mySqlDR1("tb1_HCD")
+                    If mySqlDR2 IsNot Nothing Then mySqlDR2.Dispose()
                     mySqlDR2 = dbj.ExecuteSql2(SQL_TEXT)
                     Dim w_t2(7) As String
                     For k As Integer = 0 To 6
@@ -167,6 +169,7 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             Throw New Exception("DJOY07022F08 " & ex.Message, ex)
         Finally
+            If mySqlDR2 IsNot Nothing Then mySqlDR2.Dispose()
             If mySqlDR1 IsNot Nothing Then
                 mySqlDR1.Dispose()
             End If

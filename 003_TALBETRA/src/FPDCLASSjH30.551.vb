@@ -197,6 +197,7 @@ Partial Public Class FPDCLASSjH30
                     " AND t5.DIV=05+1" & _
                     " AND t6.DIV=06+1"
 
+                    If rsDB2 IsNot Nothing Then rsDB2.Dispose()
                     rsDB2 = CType(dbj.ExecuteSql2(SQLSTR2), Odbc.OdbcDataReader)     'SQL実行
 
                     ' 61 slots, of which 0 to 59 are used. Slot = 10*(DIV-2) + k, where k is 0 for
@@ -285,6 +286,7 @@ Partial Public Class FPDCLASSjH30
                     " AND t1.TCD=" & rsDB1("tb1_TCD") & _
                     " AND t1.HCD=" & rsDB1("tb1_HCD")
 
+                    If rsDB2 IsNot Nothing Then rsDB2.Dispose()
                     rsDB2 = CType(dbj.ExecuteSql2(SQLSTR2), Odbc.OdbcDataReader)     'SQL実行
 
 
@@ -564,6 +566,7 @@ Partial Public Class FPDCLASSjH30
             ' as InnerException. Records built before the failure stay in JISYFDW and OUTCNT.
             Throw New Exception(String.Concat("DJOY07023F01 ", ex.Message), ex)
         Finally
+            If rsDB2 IsNot Nothing Then rsDB2.Dispose()
             ' Runs on both success and failure, so the outer reader is released even when a record
             ' fails to format.
             If rsDB1 IsNot Nothing Then

@@ -84,6 +84,7 @@ Partial Public Class FPDCLASSjH30
                 ' reformatted as yyyy/MM/dd to match the NENDO literal.
                 SQL1 += " WHERE " & " t1.NENDO='" & g年度.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & DR.Item("tb1_TCD") & " AND t1.HCD=" & DR.Item("tb1_HCD")
                 SQL1 += " AND t1.DIV=1+8"
+                If DR1 IsNot Nothing Then DR1.Dispose()
                 DR1 = dbj.ExecuteSql2(SQL1)
                 ''レコード以外の場合
                 Dim g1(10) As String
@@ -105,6 +106,7 @@ Partial Public Class FPDCLASSjH30
                 SQL1 += "SELECT t1.J1501 As t1_J1501,t1.J1502 As t1_J1502,t1.J1503 As t1_J1503,t1.J1504 As t1_J1504,t1.J1505 As t1_J1505,t1.J1506 As t1_J1506,t1.J1508 As t1_J1508,t1.J1509 As t1_J1509"
                 SQL1 += " FROM JISY08F22D As t1"
                 SQL1 += " WHERE " & " t1.NENDO='" & g年度.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & DR.Item("tb1_TCD") & " AND t1.HCD=" & DR.Item("tb1_HCD")
+                If DR1 IsNot Nothing Then DR1.Dispose()
                 DR1 = dbj.ExecuteSql2(SQL1)
                 Dim g2(8) As String
 
@@ -208,6 +210,7 @@ SLAND:
             ' The original exception is kept as the inner exception.
             Throw New Exception("DJOY07023F02 " & ex.Message, ex)
         Finally
+            If DR1 IsNot Nothing Then DR1.Dispose()
             If DR IsNot Nothing Then DR.Dispose()
         End Try
 

@@ -84,6 +84,7 @@ Partial Public Class FPDCLASSjH30
                              & " AND " & "t1.HCD=" & dbReader01.Item("tb1_HCD")
                     strSQLb += " AND " & "t1.DIV=1+17"
 
+                    If dbReader02 IsNot Nothing Then dbReader02.Dispose()
                     dbReader02 = dbj.ExecuteSql2(strSQLb)
 
                     Dim wOUTDS26(10) As String
@@ -142,6 +143,7 @@ Partial Public Class FPDCLASSjH30
                     strSQLb += " WHERE " & " t1.NENDO='" & wNENDO.ToString("yyyy/MM/dd") & "'" & " AND " & "t1.TCD=" & dbReader01.Item("tb1_TCD") _
                              & " AND " & "t1.HCD=" & dbReader01.Item("tb1_HCD")
 
+                    If dbReader02 IsNot Nothing Then dbReader02.Dispose()
                     dbReader02 = dbj.ExecuteSql2(strSQLb)
 
                     Dim wOUTDS27(8) As String
@@ -255,6 +257,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY07023F04 " + ex.Message, ex)
 
         Finally
+            If dbReader02 IsNot Nothing Then dbReader02.Dispose()
             If dbReader01 IsNot Nothing Then
                 dbReader01.Dispose()
             End If

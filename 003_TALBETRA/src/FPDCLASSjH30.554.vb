@@ -169,6 +169,7 @@ Partial Public Class FPDCLASSjH30
                             & " AND t4.DIV=04+19" _
                             & " AND t5.DIV=05+19" _
                             & " AND t6.DIV=06+19"
+                    If myReader2 IsNot Nothing Then myReader2.Dispose()
                     myReader2 = dbj.ExecuteSql2(SqlStr)
 
                     ' chk holds the six monthly rows flattened nine columns per row, so the index
@@ -423,6 +424,7 @@ Partial Public Class FPDCLASSjH30
             ' counting them.
             Throw New Exception("DJOY07023F05 " & ex.Message, ex)
         Finally
+            If myReader2 IsNot Nothing Then myReader2.Dispose()
             ' This runs on success and on failure, so the outer reader is released even when a row
             ' fails to format.
             If myReader IsNot Nothing Then myReader.Dispose()

@@ -87,11 +87,15 @@ Partial Public Class FPDCLASSjH30
                     ' yyyy/MM/dd so it compares equal to the stored value.
                     SqlSTRw2 = SqlSTRw2 & " WHERE  t1.NENDO='" & wC_NENDO.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & SqlResr("tb1_TCD") & " AND t1.HCD=" & SqlResr("tb1_HCD")
                     SqlSTRw2 = SqlSTRw2 & " AND t1.DIV=1+26"
+                    If SqlResr2 IsNot Nothing Then SqlResr2.Dispose()
                     SqlResr2 = dbj.ExecuteSql2(SqlSTRw2)
                     Dim wGD(9) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8}
+                        wGD(k) = "0"
+                    Next
                     With SqlResr2
                         ' Only the first row is read. If there is no row or a column is NULL, the
-                        ' matching wGD entry stays Nothing.
+                        ' matching wGD entry keeps its start value.
                         If SqlResr2.HasRows Then
                             SqlResr2.Read()
                             If Not IsDBNull(SqlResr2.Item("t1_J0001")) Then
@@ -131,8 +135,12 @@ Partial Public Class FPDCLASSjH30
                     ' There is no DIV condition here, so the first matching row is used whatever
                     ' its DIV.
                     SqlSTRw2 = SqlSTRw2 & " WHERE  t1.NENDO='" & wC_NENDO.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & SqlResr("tb1_TCD") & " AND t1.HCD=" & SqlResr("tb1_HCD")
+                    If SqlResr2 IsNot Nothing Then SqlResr2.Dispose()
                     SqlResr2 = dbj.ExecuteSql2(SqlSTRw2)
                     Dim wG22(7) As String
+                    For k As Integer = 0 To 6
+                        wG22(k) = "0"
+                    Next
                     With SqlResr2
                         If SqlResr2.HasRows Then
                             SqlResr2.Read()
@@ -243,6 +251,7 @@ Partial Public Class FPDCLASSjH30
             ' the inner exception.
             Throw New Exception("DJOY07023F06 " & ex.Message, ex)
         Finally
+            If SqlResr2 IsNot Nothing Then SqlResr2.Dispose()
             If SqlResr IsNot Nothing Then
                 SqlResr.Dispose()
             End If

@@ -107,6 +107,7 @@ Partial Public Class FPDCLASSjH30
                       "t6.DIV=06+28"
                     ' A new sub-total query runs for every yearly row, so the cost grows with the
                     ' number of insurers and years matched.
+                    If JISH2 IsNot Nothing Then JISH2.Dispose()
                     JISH2 = dbj.ExecuteSql2(strSQL2)
                     ' There are 55 slots, 0 to 54, and 0 to 53 are used. Each sub-total row fills
                     ' nine slots in the column order J0001, J0011 to J0015, J0017 to J0019, and
@@ -368,6 +369,7 @@ Partial Public Class FPDCLASSjH30
             ' the inner one.
             Throw New Exception("DJOY07023F07 " & ex.Message, ex)  'ｴﾗｰの場合
         Finally
+            If JISH2 IsNot Nothing Then JISH2.Dispose()
             ' The outer reader is released whether the loop completes or throws.
             If Not JISH1 Is Nothing Then
                 JISH1.Dispose()

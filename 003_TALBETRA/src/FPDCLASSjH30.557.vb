@@ -105,6 +105,7 @@ Partial Public Class FPDCLASSjH30
 					' DIV 36 for the same year, prefecture and insurer supplies the 家族 fields 48
 					' and 85 to 92. The DIV 35 row supplies the 世帯主 fields 47 and 77 to 84.
 					sql2 = sql2 & " AND t1.DIV=1+35"
+					If rs2 IsNot Nothing Then rs2.Dispose()
 					rs2 = dbj.ExecuteSql2(sql2)
 					Dim tb1 As String() = New String(9) {} 
 					If rs2.HasRows Then
@@ -146,6 +147,7 @@ Partial Public Class FPDCLASSjH30
 					sql2 = sql2 & "SELECT t1.J4501 As t1_J4501,t1.J4502 As t1_J4502,t1.J4503 As t1_J4503,t1.J4504 As t1_J4504,t1.J4505 As t1_J4505,t1.J4508 As t1_J4508,t1.J4509 As t1_J4509"
 					sql2 = sql2 & " FROM JISY08F22D As t1"
 					sql2 = sql2 & " WHERE  t1.NENDO='" & wNENDO.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & rs("tb1_TCD") & " AND t1.HCD=" & rs("tb1_HCD")
+					If rs2 IsNot Nothing Then rs2.Dispose()
 					rs2 = dbj.ExecuteSql2(sql2)
 					Dim tb2 As String() = New String(7) {}
 					If rs2.HasRows Then
@@ -272,7 +274,8 @@ Partial Public Class FPDCLASSjH30
 			' Prefixes the function name and keeps the original as InnerException.
 			Throw New Exception("DJOY07023F08 " & ex.Message, ex)
 		Finally
-			' Only rs is disposed here.
+			If rs2 IsNot Nothing Then rs2.Dispose()
+			' The readers are disposed here.
 			If Not rs Is Nothing Then
 				rs.Dispose()
 			End If

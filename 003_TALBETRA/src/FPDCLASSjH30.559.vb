@@ -429,6 +429,7 @@ Partial Public Class FPDCLASSjH30
             ' exception. Failure is reported only by exception.
             Throw New Exception("DJOY07024 " & objError.Message, objError)
         Finally
+            If objFile IsNot Nothing Then objFile.Dispose()
             'カウント加算
             If OUTCNT = 0 And File.Exists(gPATH) = True Then
                 ' Finally runs after success and after an exception alike. A call that wrote no

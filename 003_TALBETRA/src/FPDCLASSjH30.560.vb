@@ -103,6 +103,7 @@ Partial Public Class FPDCLASSjH30
                              " AND " &
                              " t1.NENDO='" & NENDO_WK.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & rn("tb1_TCD") & " AND t1.HCD=" & rn("tb1_HCD") &
                              " AND t1.DIV=01+1 AND t2.DIV=02+1 AND t3.DIV=03+1 AND t4.DIV=04+1 AND t5.DIV=05+1 AND t6.DIV=06+1"
+                    If rn1 IsNot Nothing Then rn1.Dispose()
                     rn1 = dbj.ExecuteSql2(w_Sql)
                     ' This holds ten values for each of the six breakdown rows. The slot index is
                     ' 10*(n-1)+k, where n is the alias number and k is 0 for J0001 or 1 to 9 for
@@ -192,6 +193,7 @@ Partial Public Class FPDCLASSjH30
 
                     w_Sql = w_Sql & " WHERE " &
                              " t1.NENDO='" & NENDO_WK.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & rn("tb1_TCD") & " AND t1.HCD=" & rn("tb1_HCD")
+                    If rn1 IsNot Nothing Then rn1.Dispose()
                     rn1 = dbj.ExecuteSql2(w_Sql)
                     ' Only index 0 is used.
                     Dim vntCVS_DATA1(1) As String 'CSV編集用
@@ -396,6 +398,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY07024F01 " & ex.Message, ex)
 
         Finally
+            If rn1 IsNot Nothing Then rn1.Dispose()
             'レコードセットを閉じる
             If rn Is Nothing Then
             Else

@@ -126,11 +126,15 @@ Partial Public Class FPDCLASSjH30
                     ' The database evaluates 1+8 as 9, so this reads the DIV 9 row of the same
                     ' table that supplied the DIV 8 summary row.
                     sSQLs = sSQLs & "t1.DIV=1+8"
+                    If uReader IsNot Nothing Then uReader.Dispose()
                     uReader = dbj.ExecuteSql2(sSQLs) '実行
                     Dim jyfdw1(10) As String
+                    For Each k0 As Integer In {1, 2, 3, 4, 5, 6, 8, 9}
+                        jyfdw1(k0) = "0"
+                    Next
                     If uReader.HasRows Then
-                        ' Only the first matching row is read. Slots stay Nothing when no row
-                        ' exists or a column is null.
+                        ' Only the first matching row is read. Slots keep their start values ("0"
+                        ' for the amounts) when no row exists or a column is null.
                         uReader.Read()
                         If IsDBNull(uReader.Item("t1_J0001")) = False Then
                             jyfdw1(0) = uReader.Item("t1_J0001")
@@ -181,8 +185,12 @@ Partial Public Class FPDCLASSjH30
                     sSQLs = sSQLs & "t1.TCD=" & jReader.Item("tb1_TCD")
                     sSQLs = sSQLs & " AND "
                     sSQLs = sSQLs & "t1.HCD=" & jReader.Item("tb1_HCD")
+                    If uReader IsNot Nothing Then uReader.Dispose()
                     uReader = dbj.ExecuteSql2(sSQLs) '実行
                     Dim jyfdw2(8) As String
+                    For k0 As Integer = 0 To 7
+                        jyfdw2(k0) = "0"
+                    Next
                     If uReader.HasRows Then
                         uReader.Read()
                         If IsDBNull(uReader.Item("t1_J1501")) = False Then
@@ -304,6 +312,7 @@ Partial Public Class FPDCLASSjH30
             ' message.
             Throw New Exception("DJOY07024F02 " & ex.Message, ex)
         Finally
+            If uReader IsNot Nothing Then uReader.Dispose()
             If Not jReader Is Nothing Then
                 jReader.Dispose()
             End If

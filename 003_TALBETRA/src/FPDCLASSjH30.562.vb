@@ -158,6 +158,7 @@ Partial Public Class FPDCLASSjH30
 
                     strSQL1 = strSQL1 & " AND t1.DIV=01+10 AND t2.DIV=02+10 AND t3.DIV=03+10 AND t4.DIV=04+10 AND t5.DIV=05+10 AND t6.DIV=06+10"
 
+                    If fani1 IsNot Nothing Then fani1.Dispose()
                     fani1 = dbj.ExecuteSql2(strSQL1)
 
                     Dim WH(60) As String
@@ -438,6 +439,7 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             Throw New Exception("DJOY07024F03 " & ex.Message, ex)
         Finally
+            If fani1 IsNot Nothing Then fani1.Dispose()
             If fani IsNot Nothing Then fani.Dispose()
         End Try
         DJOY07024F03 = True

@@ -94,6 +94,7 @@ Partial Public Class FPDCLASSjH30
                     ' instead of 17. These values feed fields 48 and 86 to 94.
                     ExecSQL1 &= " AND t1.DIV=1+17"
 
+                    If DR1 IsNot Nothing Then DR1.Dispose()
                     DR1 = dbj.ExecuteSql2(ExecSQL1)
 
                     ' Eleven slots (0 to 10), of which only 0 to 9 are filled. A slot stays
@@ -144,6 +145,7 @@ Partial Public Class FPDCLASSjH30
                     ' fields 95 to 102.
                     ExecSQL1 &= " WHERE  t1.NENDO='" & W_Date0.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & DR0("tb1_TCD") & " AND t1.HCD=" & DR0("tb1_HCD")
 
+                    If DR1 IsNot Nothing Then DR1.Dispose()
                     DR1 = dbj.ExecuteSql2(ExecSQL1)
 
                     ' Nine slots (0 to 8), of which only 0 to 7 are filled. The same Nothing rule
@@ -300,6 +302,7 @@ Partial Public Class FPDCLASSjH30
             ' count.
             Throw New Exception("DJOY07024F04 " & ex.Message, ex)
         Finally
+            If DR1 IsNot Nothing Then DR1.Dispose()
 
             If DR0 IsNot Nothing Then Call DR0.Dispose()
         End Try

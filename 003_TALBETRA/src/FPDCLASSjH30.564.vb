@@ -113,6 +113,7 @@ SQLEXE:
                     ' N; t3, for instance, reads DIV 22.
                     SQL2 = SQL2 & " AND t1.DIV=01+19 AND t2.DIV=02+19 AND t3.DIV=03+19 AND t4.DIV=04+19 AND t5.DIV=05+19 AND t6.DIV=06+19"
 
+                    If cn IsNot Nothing Then cn.Dispose()
                     cn = dbj.ExecuteSql2(SQL2)
 
                     'ワークテーブルよりカウント数をセット
@@ -742,6 +743,7 @@ SQLEXE:
             ' InnerException.
             Throw New Exception(("DJOY07024F05 " + ex.Message), ex)
         Finally
+            If cn IsNot Nothing Then cn.Dispose()
             If dataReader IsNot Nothing Then dataReader.Dispose()
         End Try
 FPDCREXT:

@@ -55,6 +55,7 @@ Partial Public Class FPDCLASSjH30
                     ' The detail figures sit in the DIV 27 rows, next to the DIV 26 rows selected
                     ' above.
                     TMPACCOUNT = TMPACCOUNT & " AND t1.DIV=1+26"
+                    If READDR2 IsNot Nothing Then READDR2.Dispose()
                     READDR2 = dbj.ExecuteSql2(TMPACCOUNT)
 
                     ' ReDim gives a fresh empty array for every insurer row, so a missing or NULL
@@ -96,6 +97,7 @@ Partial Public Class FPDCLASSjH30
                     TMPACCOUNT = TMPACCOUNT & " FROM JISY08F22E As t1"
                     ' Unlike the JISY08F21E lookup, this one has no DIV filter.
                     TMPACCOUNT = TMPACCOUNT & " WHERE " & " t1.NENDO='" & WT_NENDO.ToString("yyyy/MM/dd") & "' AND " & "t1.TCD=" & READDR("tb1_TCD") & " AND " & "t1.HCD=" & READDR("tb1_HCD")
+                    If READDR2 IsNot Nothing Then READDR2.Dispose()
                     READDR2 = dbj.ExecuteSql2(TMPACCOUNT)
 
                     ' Eight slots are made, but only 0 to 6 are filled.
@@ -238,6 +240,7 @@ Partial Public Class FPDCLASSjH30
             ' InnerException.
             Throw New Exception("DJOY07024F06 " & ex.Message, ex)
         Finally
+            If READDR2 IsNot Nothing Then READDR2.Dispose()
             If READDR IsNot Nothing Then READDR.Dispose()
         End Try
 

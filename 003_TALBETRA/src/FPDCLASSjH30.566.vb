@@ -104,12 +104,16 @@ Partial Public Class FPDCLASSjH30
                     ' months.
                     SQLSTRING2 &= " AND t1.DIV=01+28 AND t2.DIV=02+28 AND t3.DIV=03+28 AND t4.DIV=04+28 AND t5.DIV=05+28 AND t6.DIV=06+28"
 
+                    If TEMPR2 IsNot Nothing Then TEMPR2.Dispose()
                     TEMPR2 = dbj.ExecuteSql2(SQLSTRING2)
                     Dim w_JISS(54) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        w_JISS(k) = "0"
+                    Next
                     ' The six-way join yields a row only when all six monthly rows (DIV 29 to 34)
                     ' exist for this year, prefecture and insurer. If any of them is missing, or a
-                    ' column is NULL, the matching w_JISS slots stay Nothing and the Decimal.Parse
-                    ' calls below throw, which ends the whole run through the Catch. Only the
+                    ' column is NULL, the matching w_JISS amount slots stay "0" and are written as
+                    ' zero. Only the
                     ' first row returned is read.
                     If TEMPR2.HasRows AndAlso TEMPR2.Read() Then
                         ' The slot index is 9 × (month − 1) + column position, with columns in the
@@ -515,6 +519,7 @@ Partial Public Class FPDCLASSjH30
             ' InnerException, so the failing step can still be traced.
             Throw New Exception("DJOY07024F07 " & ex.Message, ex)
         Finally
+            If TEMPR2 IsNot Nothing Then TEMPR2.Dispose()
             ' TEMPR1 is disposed whether the loop ends normally or through an exception.
             If TEMPR1 IsNot Nothing Then TEMPR1.Dispose()
         End Try

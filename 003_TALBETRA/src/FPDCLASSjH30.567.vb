@@ -64,6 +64,7 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR2 = SQLSTR2 & " WHERE  t1.NENDO=" & "'" & Record_NEN.ToString("yyyy/MM/dd") & "'" & " AND t1.TCD=" & objReader("tb1_TCD") & " AND t1.HCD=" & objReader("tb1_HCD")
                     ' The detail rows for this table use DIV 36, while the main rows use DIV 35.
                     SQLSTR2 = SQLSTR2 & " AND t1.DIV=1+35"
+                    If objReader1 IsNot Nothing Then objReader1.Dispose()
                     objReader1 = dbj.ExecuteSql2(SQLSTR2)
                     ' Ten slots, 0 to 9. Without a detail row or with a null column, a slot stays
                     ' Nothing, and Decimal.Parse below then throws for the whole call.
@@ -84,6 +85,7 @@ Partial Public Class FPDCLASSjH30
 
                     SQLSTR2 = SQLSTR2 & " FROM JISY08F22E As t1"
                     SQLSTR2 = SQLSTR2 & " WHERE  t1.NENDO=" & "'" & Record_NEN.ToString("yyyy/MM/dd") & "'" & " AND t1.TCD=" & objReader("tb1_TCD") & " AND t1.HCD=" & objReader("tb1_HCD")
+                    If objReader1 IsNot Nothing Then objReader1.Dispose()
                     objReader1 = dbj.ExecuteSql2(SQLSTR2)
                     ' Eight slots, 0 to 7. The same rule holds for a missing row or a null column.
                     ReDim DWJ(7)
@@ -186,7 +188,8 @@ L30001:
             ' error is kept as the inner exception.
             Throw New Exception("DJOY07024F08 " & ex.Message, ex)
         Finally
-            ' Only the main reader is disposed here.
+            If objReader1 IsNot Nothing Then objReader1.Dispose()
+            ' The readers are disposed here.
             If objReader IsNot Nothing Then
                 objReader.Dispose()
             End If

@@ -1662,6 +1662,7 @@ Partial Public Class FPDCLASSjH30
             Throw New System.Exception("DJOY07025 " + ex.Message, ex)
 
         Finally
+            If writer IsNot Nothing Then writer.Dispose()
             ' The StreamWriter has already created or truncated the file. So a run that wrote no
             ' rows, or threw before the first Write, removes the file here. This block also runs
             ' when an exception is being rethrown.

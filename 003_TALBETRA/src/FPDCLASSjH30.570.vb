@@ -136,6 +136,7 @@ Partial Public Class FPDCLASSjH30
                     strSQL2 = strSQL2 & " AND t5.DIV=" & "05+1"
                     strSQL2 = strSQL2 & " AND t6.DIV=" & "06+1"
 
+                    If rs2 IsNot Nothing Then rs2.Dispose()
                     rs2 = dbj.ExecuteSql2(strSQL2)
 
                     Dim t1_J0151_金額 As String
@@ -413,6 +414,7 @@ Partial Public Class FPDCLASSjH30
                     strSQL2 = strSQL2 & " AND t1.TCD=" & rs("tb1_TCD")
                     strSQL2 = strSQL2 & " AND t1.HCD=" & rs("tb1_HCD")
 
+                    If rs2 IsNot Nothing Then rs2.Dispose()
                     rs2 = dbj.ExecuteSql2(strSQL2)
 
                     Dim W月数 As String
@@ -648,6 +650,7 @@ Partial Public Class FPDCLASSjH30
             ' as InnerException.
             Throw New Exception("DJOY07025F01 " & ex.Message, ex)
         Finally
+            If rs2 IsNot Nothing Then rs2.Dispose()
             ' The outer reader is disposed whether the loop finishes or throws.
             If rs IsNot Nothing Then
                 rs.Dispose()

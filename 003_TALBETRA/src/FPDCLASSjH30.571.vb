@@ -65,6 +65,7 @@ Partial Public Class FPDCLASSjH30
                     ' Only the first DIV 9 row for the same year, prefecture and insurer is used.
                     W_SQL = W_SQL & " AND t1.DIV=1+8"
 
+                    If tb1_1 IsNot Nothing Then tb1_1.Dispose()
                     tb1_1 = dbj.ExecuteSql2(W_SQL)        'SQLの実行
 
                     ' rec1 holds eleven slots but only 0 to 9 are filled. A missing row or null
@@ -92,6 +93,7 @@ Partial Public Class FPDCLASSjH30
                     ' This query has no DIV condition, and only its first row is read.
                     W_SQL = W_SQL & " WHERE  t1.NENDO='" & dt収集日.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & tb1("tb1_TCD") & " AND t1.HCD=" & tb1("tb1_HCD")
 
+                    If tb1_1 IsNot Nothing Then tb1_1.Dispose()
                     tb1_1 = dbj.ExecuteSql2(W_SQL)        'SQLの実行
 
                     Dim rec2(8) As String
@@ -190,6 +192,7 @@ Partial Public Class FPDCLASSjH30
             ' The inner exception is kept, so the original stack and type stay available.
             Throw New Exception("DJOY07025F02 " & ex.Message, ex)
         Finally
+            If tb1_1 IsNot Nothing Then tb1_1.Dispose()
             If tb1 IsNot Nothing Then
                 tb1.Dispose()
             End If

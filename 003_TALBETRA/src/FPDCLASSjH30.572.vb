@@ -125,6 +125,7 @@ Partial Public Class FPDCLASSjH30
                     ' summary row read by the outer query is DIV 10.
                     mySQL2 += " AND t1.DIV=01+10 AND t2.DIV=02+10 AND t3.DIV=03+10 AND t4.DIV=04+10 AND t5.DIV=05+10 AND t6.DIV=06+10"
 
+                    If rsTmp2 IsNot Nothing Then rsTmp2.Dispose()
                     rsTmp2 = dbj.ExecuteSql2(mySQL2)
 
                     Dim t規制外 As String = ""
@@ -585,6 +586,7 @@ Partial Public Class FPDCLASSjH30
             ' inner one, so parse failures on any record still show their source.
             Throw New System.Exception("DJOY07025F03 " & ex.Message, ex)
         Finally
+            If rsTmp2 IsNot Nothing Then rsTmp2.Dispose()
             ' The outer reader is disposed whether the loop finishes or throws.
             If (Not rsTmp Is Nothing) Then
                 rsTmp.Dispose()

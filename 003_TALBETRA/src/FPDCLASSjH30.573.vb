@@ -87,6 +87,7 @@ Partial Public Class FPDCLASSjH30
                     ' The text reaches the database as DIV=1+17, so the related division is read
                     ' as DIV 18.
                     sqlY += " AND t1.DIV=1" & "+17"
+                    If rsY IsNot Nothing Then rsY.Dispose()
                     rsY = dbj.ExecuteSql2(sqlY)
 
                     Dim t1_J0001 As String = Nothing
@@ -151,6 +152,7 @@ Partial Public Class FPDCLASSjH30
                        " t1.NENDO='" & 国診年度.ToString("yyyy/MM/dd") & "'" &
                        " AND t1.TCD=" & rs("tb1_TCD") &
                        " AND t1.HCD=" & rs("tb1_HCD")
+                    If rsY IsNot Nothing Then rsY.Dispose()
                     rsY = dbj.ExecuteSql2(sqlY)
 
                     Dim t1_J2501 As String = Nothing
@@ -280,7 +282,8 @@ Partial Public Class FPDCLASSjH30
             ' The original exception is kept as InnerException for its stack trace.
             Throw New Exception("DJOY07025F04 " & e.Message, e)
         Finally
-            ' Only the main reader is disposed here.
+            If rsY IsNot Nothing Then rsY.Dispose()
+            ' The readers are disposed here.
             If rs IsNot Nothing Then
                 rs.Dispose()
             End If

@@ -103,6 +103,7 @@ Partial Public Class FPDCLASSjH30
                         " AND t5.DIV=05+19" &
                         " AND t6.DIV=06+19"
 
+                    If kyufuReader IsNot Nothing Then kyufuReader.Dispose()
                     kyufuReader = dbj.ExecuteSql2(s)
 
                     ' Slots 0–53 hold the six inner rows, nine fields each, in the order J0001,
@@ -596,6 +597,7 @@ Partial Public Class FPDCLASSjH30
             ' InnerException so the failing step can still be traced.
             Throw New Exception("DJOY07025F05 " & ex.Message, ex)
         Finally
+            If kyufuReader IsNot Nothing Then kyufuReader.Dispose()
             ' Runs on success and on failure. An exception from the query means the reader may
             ' still be Nothing, hence the check.
             If JISmeisaiReader IsNot Nothing Then

@@ -100,6 +100,7 @@ Partial Public Class FPDCLASSjH30
                     st1SQL = st1SQL & " AND t1.DIV=1+26"
 
                     'SQL文の実行 
+                    If rs1 IsNot Nothing Then rs1.Dispose()
                     rs1 = dbj.ExecuteSql2(st1SQL)
 
                     '   文字列配列初期化 
@@ -147,6 +148,7 @@ Partial Public Class FPDCLASSjH30
                     st1SQL = st1SQL & " FROM JISY08F22A As t1"
                     st1SQL = st1SQL & " WHERE  t1.NENDO='" & InpNend.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & rs!tb1_TCD & " AND t1.HCD=" & rs!tb1_HCD
 
+                    If rs1 IsNot Nothing Then rs1.Dispose()
                     rs1 = dbj.ExecuteSql2(st1SQL)
 
                     ' Eight slots are allocated but only 0 to 6 are filled.
@@ -295,6 +297,7 @@ Partial Public Class FPDCLASSjH30
             ' the inner exception.
             Throw New Exception("DJOY07025F06 " & ex.Message, ex)
         Finally
+            If rs1 IsNot Nothing Then rs1.Dispose()
             '   オブジェクト格納メモリの解放 
             If rs IsNot Nothing Then
                 ' The outer reader is disposed whether the loop finishes or throws.

@@ -154,6 +154,7 @@ Partial Public Class FPDCLASSjH30
                                     " AND t5.DIV=" & "05+28" &
                                     " AND t6.DIV=" & "06+28"
 
+                    If rsh_o IsNot Nothing Then rsh_o.Dispose()
                     rsh_o = dbj.ExecuteSql2(sqlstr)
 
                     Dim ArrJ(54) As String
@@ -489,6 +490,7 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             Throw New Exception("DJOY07025F07 " & ex.Message, ex)
         Finally
+            If rsh_o IsNot Nothing Then rsh_o.Dispose()
             If rs IsNot Nothing Then
                 rs.Dispose()
             End If

@@ -109,8 +109,12 @@ Partial Public Class FPDCLASSjH30
                     ' The companion record has DIV 36 (35 + 1) and shares the year, prefecture and
                     ' insurer of the DIV 35 row.
                     SQL2 += " AND t1.DIV=1+35"
+                    If RS2 IsNot Nothing Then RS2.Dispose()
                     RS2 = dbj.ExecuteSql2(SQL2)
                     Dim TW1(9) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8}
+                        TW1(k) = "0"
+                    Next
 
                     ' Only the first matching row is read. A null column leaves its TW1 entry as
                     ' Nothing.
@@ -139,8 +143,12 @@ Partial Public Class FPDCLASSjH30
                             + " t1.NENDO='" & TNENDO.ToString("yyyy/MM/dd") & "'" _
                             + " AND t1.TCD=" & RS1("tb1_TCD") _
                             & " AND t1.HCD=" & RS1("tb1_HCD")
+                    If RS2 IsNot Nothing Then RS2.Dispose()
                     RS2 = dbj.ExecuteSql2(SQL2)
                     Dim TW2(7) As String
+                    For k As Integer = 0 To 6
+                        TW2(k) = "0"
+                    Next
 
                     ' Only the first matching JISY08F22A row is read. A null column leaves its TW2
                     ' entry as Nothing.
@@ -287,6 +295,7 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             Throw New Exception("DJOY07025F08 " + ex.Message, ex)
         Finally
+            If RS2 IsNot Nothing Then RS2.Dispose()
             If RS1 IsNot Nothing Then RS1.Dispose()
         End Try
 

@@ -409,6 +409,7 @@ Partial Public Class FPDCLASSjH30
             ' receive False; the function returns True whenever it returns at all.
             Throw New Exception("DJOY07026 " & ex.Message, ex)
         Finally
+            If outf IsNot Nothing Then outf.Dispose()
 
             '出力件数=0なら、ファイルを削除
             If OUTCNT = 0 And (System.IO.File.Exists(gPATH) = True) Then

@@ -134,6 +134,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' This is an inner self-join. All six DIV rows must exist for the same
                     ' NENDO/TCD/HCD, otherwise no row comes back and every amount slot keeps "0".
+                    If Rs2 IsNot Nothing Then Rs2.Dispose()
                     Rs2 = dbj.ExecuteSql2(SqlSc2)             'SQL文の実行
 
                     ' Slot = (n - 1) * 10 + column position, where n is the table alias number.
@@ -215,6 +216,7 @@ Partial Public Class FPDCLASSjH30
                             " t1.TCD=" & Rs("tb1_TCD") & " AND" &
                             " t1.HCD=" & Rs("tb1_HCD")
 
+                    If Rs2 IsNot Nothing Then Rs2.Dispose()
                     Rs2 = dbj.ExecuteSql2(SqlSc2)             'SQL文の実行
 
                     ' Only slot 0 is used.
@@ -684,7 +686,8 @@ Partial Public Class FPDCLASSjH30
             ' as InnerException. Records already written stay in JISYFDW and OUTCNT.
             Throw New Exception("DJOY07026F01 " & ex.Message, ex)
         Finally
-            ' Only the main reader is disposed here.
+            If Rs2 IsNot Nothing Then Rs2.Dispose()
+            ' The readers are disposed here.
             If Rs IsNot Nothing Then Rs.Dispose()
         End Try
         ' This line is reached only when every main row has been formatted without an exception.

@@ -236,6 +236,7 @@ Partial Public Class FPDCLASSjH30
 
             Throw New Exception("DJOY07026F02 " & ex.Message, ex)
         Finally
+            If dbReader2 IsNot Nothing Then dbReader2.Dispose()
             If dbReader IsNot Nothing Then
                 dbReader.Dispose()
             End If

@@ -92,6 +92,7 @@ Partial Public Class FPDCLASSjH30
                     ' the join multiplies the result rows.
                     sql2 = sql2 & " AND t1.DIV=01+10 AND t2.DIV=02+10 AND t3.DIV=03+10 AND t4.DIV=04+10 AND t5.DIV=05+10 AND t6.DIV=06+10"
 
+                    If rs2 IsNot Nothing Then rs2.Dispose()
                     rs2 = dbj.ExecuteSql2(sql2)
                     ' fldBuf holds the six detail rows flattened by DIV and column. The index is
                     ' (DIV - 11) * 10 + column position, where J0001 is position 0 and J0011 to
@@ -341,6 +342,7 @@ Partial Public Class FPDCLASSjH30
             ' InnerException.
             Throw New Exception("DJOY07026F03 " & ex.Message, ex)
         Finally
+            If rs2 IsNot Nothing Then rs2.Dispose()
             If rs1 IsNot Nothing Then rs1.Dispose()
         End Try
         DJOY07026F03 = True

@@ -100,10 +100,15 @@ Partial Public Class FPDCLASSjH30
                     wkey += " AND t1.DIV=1+17"
 
                     ' DR2 is replaced by each lookup. Only its first row is read.
+                    If DR2 IsNot Nothing Then DR2.Dispose()
                     DR2 = dbj.ExecuteSql2(wkey)
 
-                    ' Entries stay Nothing when no DIV 18 row exists or a column is NULL.
+                    ' Entries keep their start values ("0" for the amounts) when no DIV 18 row
+                    ' exists or a column is NULL.
                     Dim s1 As String() = New String(10) {}
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9}
+                        s1(k) = "0"
+                    Next
                     If DR2.HasRows AndAlso DR2.Read() Then
                         If Not IsDBNull(DR2("t1_J0001")) Then s1(0) = DR2("t1_J0001")
                         If Not IsDBNull(DR2("t1_J0011")) Then s1(1) = DR2("t1_J0011")
@@ -123,6 +128,7 @@ Partial Public Class FPDCLASSjH30
                         " t1.NENDO='" & DTMP.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & DR1("tb1_TCD") & " AND t1.HCD=" & DR1("tb1_HCD")
                     ' JISY08F22B is matched without a DIV condition, and the first row returned
                     ' supplies the municipal totals.
+                    If DR2 IsNot Nothing Then DR2.Dispose()
                     DR2 = dbj.ExecuteSql2(wkey)
 
                     Dim s2(8) As String
@@ -248,6 +254,7 @@ Partial Public Class FPDCLASSjH30
             ' the inner exception.
             Throw New Exception("DJOY07026F04 " + ex.Message, ex)
         Finally
+            If DR2 IsNot Nothing Then DR2.Dispose()
             If Not DR1 Is Nothing Then DR1.Dispose()
         End Try
         ' Reached when the query returned no rows too, so True does not mean a row was added.

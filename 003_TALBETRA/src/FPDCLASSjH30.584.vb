@@ -175,6 +175,7 @@ Partial Public Class FPDCLASSjH30
                     + "t5.DIV=" + "05+19 AND " _
                     + "t6.DIV=" + "06+19"
 
+                    If RS1 IsNot Nothing Then RS1.Dispose()
                     RS1 = dbj.ExecuteSql2(strSQL2)
 
                     Dim wDATA(54) As String
@@ -545,6 +546,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY07026F05 " & ex.Message, ex)
 
         Finally
+            If RS1 IsNot Nothing Then RS1.Dispose()
 
             If RS IsNot Nothing Then RS.Dispose()
 

@@ -147,6 +147,7 @@ Partial Public Class FPDCLASSjH30
                     ' prefecture and insurer.
                     strSQL2 = strSQL2 & " AND t1.DIV=1+26"
 
+                    If db_reader2 IsNot Nothing Then db_reader2.Dispose()
                     db_reader2 = dbj.ExecuteSql2(strSQL2)
 
                     '地域包括支援事業費情報テーブル検索()
@@ -182,6 +183,7 @@ Partial Public Class FPDCLASSjH30
                              & " AND t1.TCD=" & db_reader("tb1_TCD") _
                              & " AND t1.HCD=" & db_reader("tb1_HCD")
 
+                    If db_reader2 IsNot Nothing Then db_reader2.Dispose()
                     db_reader2 = dbj.ExecuteSql2(strSQL2)
 
                     Dim vntArray1(7) As String
@@ -293,6 +295,7 @@ Partial Public Class FPDCLASSjH30
             ' Prefixes the function name and keeps the original error as the inner exception.
             Throw New Exception("DJOY07026F06 " & ex.Message, ex)
         Finally
+            If db_reader2 IsNot Nothing Then db_reader2.Dispose()
             If Not db_reader Is Nothing Then db_reader.Dispose()
         End Try
 

@@ -109,6 +109,7 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR2 = SQLSTR2 + " WHERE t1.NENDO = t2.NENDO AND t1.TCD   = t2.TCD AND t1.HCD   = t2.HCD AND t1.NENDO = t3.NENDO AND t1.TCD   = t3.TCD AND t1.HCD   = t3.HCD AND t1.NENDO = t4.NENDO AND t1.TCD   = t4.TCD AND t1.HCD   = t4.HCD AND t1.NENDO = t5.NENDO AND t1.TCD   = t5.TCD AND t1.HCD   = t5.HCD AND t1.NENDO = t6.NENDO AND t1.TCD   = t6.TCD AND t1.HCD   = t6.HCD AND" & "  t1.NENDO='" & NENDO1.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & jyoken1.Item("tb1_TCD") & " AND t1.HCD=" & jyoken1.Item("tb1_HCD")
                     SQLSTR2 = SQLSTR2 & " AND t1.DIV=01+28 AND t2.DIV=02+28 AND t3.DIV=03+28 AND t4.DIV=04+28 AND t5.DIV=05+28 AND t6.DIV=06+28"
 
+                    If jyoken2 IsNot Nothing Then jyoken2.Dispose()
                     jyoken2 = dbj.ExecuteSql2(SQLSTR2)
 
                     ReDim SVALDATA(54)
@@ -455,6 +456,7 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             Throw New Exception("DJOY07026F07 " & ex.Message, ex)
         Finally
+            If jyoken2 IsNot Nothing Then jyoken2.Dispose()
             If Not jyoken1 Is Nothing Then
                 jyoken1.Dispose()
             End If

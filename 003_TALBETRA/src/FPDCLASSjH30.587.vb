@@ -76,6 +76,7 @@ Partial Public Class FPDCLASSjH30
                     ' fill fields 48 and 85-92.
                     strSQL2 += " AND t1.DIV=1+35"
 
+                    If odr2 IsNot Nothing Then odr2.Dispose()
                     odr2 = dbj.ExecuteSql2(strSQL2)
                     Dim vf(9) As String
                     For k As Integer = 0 To 8
@@ -104,6 +105,7 @@ Partial Public Class FPDCLASSjH30
                 & " AND t1.TCD=" & odr("tb1_TCD") _
                 & " AND t1.HCD=" & odr("tb1_HCD")
 
+                    If odr2 IsNot Nothing Then odr2.Dispose()
                     odr2 = dbj.ExecuteSql2(strSQL2)
                     Dim sumf(7) As String
                     For k As Integer = 0 To 6
@@ -203,6 +205,7 @@ Partial Public Class FPDCLASSjH30
             ' The original exception is kept as InnerException.
             Throw New Exception("DJOY07026F08 " & ex.Message, ex)
         Finally
+            If odr2 IsNot Nothing Then odr2.Dispose()
 
             If Not (odr Is Nothing) Then
                 odr.Dispose()

@@ -427,6 +427,7 @@ Partial Public Class FPDCLASSjH30
             ' the inner exception.
             Throw New Exception("DJOY070311 " & ex.Message, ex)
         Finally
+            If writer IsNot Nothing Then writer.Dispose()
             ' No rows means the file is deleted and JISCNT is unchanged. If a failure happens
             ' after some rows, the partial file stays and its rows are still added to JISCNT.
             If OUTCNT = 0 And System.IO.File.Exists(gPATH) = True Then

@@ -105,6 +105,7 @@ Partial Public Class FPDCLASSjH30
                     SqlSTRING07 += " AND t1.DIV=01+1 AND t2.DIV=02+1 AND t3.DIV=03+1 AND t4.DIV=04+1 AND t5.DIV=05+1 AND t6.DIV=06+1"
                     ' dRead07 is reused for the prepaid query below, so every detail value must be
                     ' copied out before that query runs.
+                    If dRead07 IsNot Nothing Then dRead07.Dispose()
                     dRead07 = dbj.ExecuteSql2(SqlSTRING07)
 
                     ' Sixty slots are used, 0 to 59. The index is 10 × (DIV − 2) + column
@@ -185,6 +186,7 @@ Partial Public Class FPDCLASSjH30
                     ' The prepaid value comes from a separate table, JISY08KF732, keyed the same
                     ' way as the header row. Only the first row's J0151 is used.
                     SqlSTRING07 += " WHERE " & " t1.NENDO='" & J_NENDO.ToString("yyyy/MM/dd") & "'" & " AND t1.TCD=" & dRead05.Item("tb1_TCD") & " AND t1.HCD=" & dRead05.Item("tb1_HCD") & " AND t1.KBN   = '" & dRead05.Item("tb1_KBN") & "'"
+                    If dRead07 IsNot Nothing Then dRead07.Dispose()
                     dRead07 = dbj.ExecuteSql2(SqlSTRING07)
 
                     ' Only slot 0 is used. It stays Nothing when no prepaid row exists or J0151 is
@@ -383,6 +385,7 @@ Partial Public Class FPDCLASSjH30
             ' InnerException, so callers see failures as exceptions, never as a False return.
             Throw New Exception("DJOY070311F01 " & ex.Message, ex)
         Finally
+            If dRead07 IsNot Nothing Then dRead07.Dispose()
             ' Runs on both success and failure so the header reader is always released.
             If dRead05 IsNot Nothing Then
                 dRead05.Dispose()

@@ -82,11 +82,14 @@ Partial Public Class FPDCLASSjH30
                     ' the same key, while the outer query reads DIV 8.
                     SSQL &= " AND t1.DIV=1+8"
 
+                    If reader2 IsNot Nothing Then reader2.Dispose()
                     reader2 = dbj.ExecuteSql2(SSQL)
-                    ' A missing row or a null column leaves its entry Nothing. The amount
-                    ' lines below then pass Nothing to Decimal.Parse, which throws and ends
-                    ' the whole run.
+                    ' A missing row or a null column leaves an amount entry at "0", and the
+                    ' amount lines below write zero.
                     Dim SY01(10) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9}
+                        SY01(k) = "0"
+                    Next
                     ' Only the first matching row is read; any further rows are ignored.
                     If reader2.HasRows = True AndAlso reader2.Read() Then
                         If Not IsDBNull(reader2("t1_J0001")) Then SY01(0) = reader2("t1_J0001")
@@ -112,6 +115,7 @@ Partial Public Class FPDCLASSjH30
                         & " AND t1.HCD=" & reader("tb1_HCD") _
                         & " AND t1.KBN   = '" & Replace(reader("tb1_KBN"), "'", "''") & "'"
 
+                    If reader2 IsNot Nothing Then reader2.Dispose()
                     reader2 = dbj.ExecuteSql2(SSQL)
                     ' Indexes 0 to 7 hold J1501 to J1506, then J1508 and J1509, so index 6 is
                     ' J1508.
@@ -215,6 +219,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY070311F02 " & ex.Message, ex)
 
         Finally
+            If reader2 IsNot Nothing Then reader2.Dispose()
             If reader IsNot Nothing Then reader.Dispose()
 
         End Try

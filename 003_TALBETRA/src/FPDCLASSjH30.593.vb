@@ -211,6 +211,7 @@ Partial Public Class FPDCLASSjH30
                         " AND t5.DIV=05+10" &
                         " AND t6.DIV=06+10"
 
+                    If myReader2 IsNot Nothing Then myReader2.Dispose()
                     myReader2 = dbj.ExecuteSql2(SQLcmd)
 
                     '数量／金額　収集
@@ -625,9 +626,10 @@ Partial Public Class FPDCLASSjH30
             ' InnerException.
             Throw New Exception("DJOY070311F03 " & ex.Message, ex)
         Finally
+            If myReader2 IsNot Nothing Then myReader2.Dispose()
             'クローズ
             If Not myReader Is Nothing Then
-                ' Only the outer reader is closed here.
+                ' The readers are closed here.
                 myReader.Dispose()
             End If
         End Try

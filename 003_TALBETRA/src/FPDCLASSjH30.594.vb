@@ -78,8 +78,12 @@ Partial Public Class FPDCLASSjH30
                     sql_A = sql_A & " FROM JISY08KF731 As t1"
                     sql_A = sql_A & " WHERE  t1.NENDO='" & 年度2.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & bcmd.Item("tb1_TCD") & " AND t1.HCD=" & bcmd.Item("tb1_HCD") & " AND t1.KBN   = '" & bcmd.Item("tb1_KBN") & "'"
                     sql_A = sql_A & " AND t1.DIV=1+17"
+                    If bcmd2 IsNot Nothing Then bcmd2.Dispose()
                     bcmd2 = dbj.ExecuteSql2(sql_A)
                     Dim tbl1(10) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9}
+                        tbl1(k) = "0"
+                    Next
 
                     If bcmd2.Read() Then
                         If IsDBNull(bcmd2.Item("t1_J0001")) = False Then tbl1(0) = CStr(bcmd2.Item("t1_J0001")) '事業所番号
@@ -98,8 +102,12 @@ Partial Public Class FPDCLASSjH30
                     sql_A = sql_A & " FROM JISY08KF732 As t1"
                     sql_A = sql_A & " WHERE  t1.NENDO='" & 年度2.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & bcmd.Item("tb1_TCD") & " AND t1.HCD=" & bcmd.Item("tb1_HCD") & " AND t1.KBN   = '" & bcmd.Item("tb1_KBN") & "'"
 
+                    If bcmd2 IsNot Nothing Then bcmd2.Dispose()
                     bcmd2 = dbj.ExecuteSql2(sql_A)
                     Dim tbl2(8) As String
+                    For k As Integer = 0 To 7
+                        tbl2(k) = "0"
+                    Next
 
                     If bcmd2.Read() Then
                         If IsDBNull(bcmd2.Item("t1_J2501")) = False Then tbl2(0) = CStr(bcmd2.Item("t1_J2501"))
@@ -180,6 +188,7 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             Throw New Exception("DJOY070311F04 " & ex.Message, ex)
         Finally
+            If bcmd2 IsNot Nothing Then bcmd2.Dispose()
             If bcmd IsNot Nothing Then
                 bcmd.Dispose()
             End If

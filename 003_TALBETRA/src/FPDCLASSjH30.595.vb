@@ -170,6 +170,7 @@ Partial Public Class FPDCLASSjH30
                     strSQL1 &= " AND t1.DIV=01+19 AND t2.DIV=02+19 AND t3.DIV=03+19 AND t4.DIV=04+19 AND t5.DIV=05+19 AND t6.DIV=06+19"
 
                     'SQL作成(主キー)
+                    If InpReader IsNot Nothing Then InpReader.Dispose()
                     InpReader = dbj.ExecuteSql2(strSQL1)
 
                     'データ有
@@ -572,6 +573,7 @@ Partial Public Class FPDCLASSjH30
             ' message, and the original exception is kept as the inner exception.
             Throw New Exception("DJOY070311F05 " & ex.Message, ex)
         Finally
+            If InpReader IsNot Nothing Then InpReader.Dispose()
             ' Runs on success and on failure, so preReader is released even when a record fails
             ' part way.
             If preReader IsNot Nothing Then

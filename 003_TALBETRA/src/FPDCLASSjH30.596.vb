@@ -64,6 +64,7 @@ Partial Public Class FPDCLASSjH30
                     ' Main rows are DIV 26. The detail figures for the same key are kept under DIV
                     ' 27.
                     tSQL = tSQL & " AND" & " t1.DIV=1+26"
+                    If dr2 IsNot Nothing Then dr2.Dispose()
                     dr2 = dbj.ExecuteSql2(tSQL)
                     ' Entries left unset stay Nothing when the query returns no row or the column
                     ' is DBNull. Slot 9 is never filled.
@@ -210,6 +211,7 @@ Partial Public Class FPDCLASSjH30
             ' True.
             Throw New Exception("DJOY070311F06 " & ex.Message, ex)
         Finally
+            If dr2 IsNot Nothing Then dr2.Dispose()
             ' dr is still Nothing if the first query throws, hence the check.
             If dr Is Nothing = False Then
                 dr.Dispose()

@@ -180,6 +180,7 @@ Partial Public Class FPDCLASSjH30
                     ' NENDO, TCD, HCD and KBN.
                     t_SQLtext += " AND t1.DIV=01+28 AND t2.DIV=02+28 AND t3.DIV=03+28 AND t4.DIV=04+28 AND t5.DIV=05+28 AND t6.DIV=06+28"
 
+                    If temp_myReader IsNot Nothing Then temp_myReader.Dispose()
                     temp_myReader = dbj.ExecuteSql2(t_SQLtext)
 
                     ' z has indices 0 to 54, and 0 to 53 receive the 54 columns of the six
@@ -536,6 +537,7 @@ Partial Public Class FPDCLASSjH30
             ' in OUTCNT.
             Throw New Exception("DJOY070311F07 " & ex.Message, ex)
         Finally
+            If temp_myReader IsNot Nothing Then temp_myReader.Dispose()
             'CLOSE
             If myReader IsNot Nothing Then
                 ' Runs on success and on failure, releasing the main reader.

@@ -100,6 +100,7 @@ Partial Public Class FPDCLASSjH30
                     ' the first matching row is read.
                     dmySQL &= " AND t1.DIV=1+35"
 
+                    If cYM IsNot Nothing Then cYM.Dispose()
                     cYM = dbj.ExecuteSql2(dmySQL)
 
                     Dim W5(9) As String
@@ -129,6 +130,7 @@ Partial Public Class FPDCLASSjH30
             & " AND t1.HCD=" & cmd("tb1_HCD") _
               & " AND t1.KBN   = '" & cmd("tb1_KBN") & "'"
 
+                    If cYM IsNot Nothing Then cYM.Dispose()
                     cYM = dbj.ExecuteSql2(dmySQL)
 
                     Dim W6(7) As String
@@ -225,6 +227,7 @@ Partial Public Class FPDCLASSjH30
             ' the inner one.
             Throw New Exception("DJOY070311F08 " + ex.Message, ex)
         Finally
+            If cYM IsNot Nothing Then cYM.Dispose()
             If cmd IsNot Nothing Then
                 cmd.Dispose()
             End If

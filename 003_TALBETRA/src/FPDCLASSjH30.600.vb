@@ -107,6 +107,7 @@ Partial Public Class FPDCLASSjH30
                     ' t1 to t6 therefore read DIV 2 to 7, and the main row read above is DIV 1.
                     temp = temp & " AND t1.DIV=01+1 AND t2.DIV=02+1 AND t3.DIV=03+1 AND t4.DIV=04+1 AND t5.DIV=05+1 AND t6.DIV=06+1"
 
+                    If dr02 IsNot Nothing Then dr02.Dispose()
                     dr02 = dbj.ExecuteSql2(temp)
 
                     ' DATA has 61 slots (0 to 60), and only 0 to 59 are filled. Breakdown k takes
@@ -307,6 +308,7 @@ Partial Public Class FPDCLASSjH30
                     temp = temp & "SELECT t1.J0151 As t1_J0151"
                     temp = temp & " FROM JISY08F32 As t1"
                     temp = temp & " WHERE  t1.NENDO='" & DATE41.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & dr("tb1_TCD") & " AND t1.HCD=" & dr("tb1_HCD")
+                    If dr02 IsNot Nothing Then dr02.Dispose()
                     dr02 = dbj.ExecuteSql2(temp)
 
                     ' Only slot 0 is used. It stays "0" when there is no row or the column is
@@ -515,6 +517,7 @@ Partial Public Class FPDCLASSjH30
             ' the inner exception. Records built before the failure stay in JISYFDW.
             Throw New Exception("DJOY07031F01 " & ex.Message, ex)
         Finally
+            If dr02 IsNot Nothing Then dr02.Dispose()
             ' dr is disposed on both success and failure. It is still Nothing if ExecuteSql2 threw
             ' before returning.
             If dr IsNot Nothing Then

@@ -98,6 +98,7 @@ Partial Public Class FPDCLASSjH30
                      & " AND t1.HCD=" & EDBINF1("tb1_HCD")
                     EDBSQL2 = EDBSQL2 & " AND t1.DIV=1+8"
 
+                    If EDBINF2 IsNot Nothing Then EDBINF2.Dispose()
                     EDBINF2 = dbj.ExecuteSql2(EDBSQL2)
                     ' Amount entries that get no column value keep "0".
                     Dim wFieldName(10) As String
@@ -130,6 +131,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' The second detail set comes from JISY08F32 with no DIV filter, keyed only by
                     ' year, prefecture and provider.
+                    If EDBINF2 IsNot Nothing Then EDBINF2.Dispose()
                     EDBINF2 = dbj.ExecuteSql2(EDBSQL2)
                     ' Only slots 0 to 7 are filled. Column J1507 is not read.
                     Dim wFieldName2(8) As String
@@ -278,6 +280,7 @@ Partial Public Class FPDCLASSjH30
             ' inner exception.
             Throw New Exception("DJOY07031F02 " & ex.Message, ex)
         Finally
+            If EDBINF2 IsNot Nothing Then EDBINF2.Dispose()
             ' This runs whether or not the loop threw, so the outer reader is released on both
             ' paths.
             If EDBINF1 IsNot Nothing Then EDBINF1.Dispose()

@@ -126,6 +126,7 @@ Partial Public Class FPDCLASSjH30
                         & " AND t5.DIV=05+10" _
                         & " AND t6.DIV=06+10"
 
+                    If objDR IsNot Nothing Then objDR.Dispose()
                     objDR = dbj.ExecuteSql2(strSQL)
 
                     ' The bound 60 gives 61 slots. Slots 0 to 59 are filled and 60 is left unused.
@@ -459,6 +460,7 @@ Partial Public Class FPDCLASSjH30
             ' inner exception.
             Throw (New Exception("DJOY07031F03 " & ex.Message, ex))
         Finally
+            If objDR IsNot Nothing Then objDR.Dispose()
             ' The outer reader is disposed whether the loop finished or threw.
             If objMDR IsNot Nothing Then
                 objMDR.Dispose()

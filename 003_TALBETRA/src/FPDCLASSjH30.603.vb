@@ -165,6 +165,7 @@ Partial Public Class FPDCLASSjH30
                         "AND t1." & "TCD=" & dbReader1("tb1_TCD") & " " &
                         "AND t1." & "HCD=" & dbReader1("tb1_HCD")
 
+                    If dbReader2 IsNot Nothing Then dbReader2.Dispose()
                     dbReader2 = dbj.ExecuteSql2(strSQLhs)
 
                     ' Index 6 and 7 hold J2508 and J2509, and no J2507 is read, so indexes do not
@@ -313,6 +314,7 @@ Partial Public Class FPDCLASSjH30
             ' is never returned.
             Throw New Exception("DJOY07031F04 " & ex.Message, ex)
         Finally
+            If dbReader2 IsNot Nothing Then dbReader2.Dispose()
             '取得した結果セットを破棄する
             If dbReader1 IsNot Nothing Then
                 ' The outer reader is released even when a field fails to convert, because Finally

@@ -81,11 +81,15 @@ Partial Public Class FPDCLASSjH30
                     ' 06+19, which is 25 for t6. They sit next to the DIV 19 row read by the outer
                     ' query.
                     strSQL1 = strSQL1 & " AND t1.DIV=01+19 AND t2.DIV=02+19 AND t3.DIV=03+19 AND t4.DIV=04+19 AND t5.DIV=05+19 AND t6.DIV=06+19"
+                    If objFPDra1 IsNot Nothing Then objFPDra1.Dispose()
                     objFPDra1 = dbj.ExecuteSql2(strSQL1)
 
-                    ' Bound 54 gives 55 slots, and slots 0 to 53 are used. A slot stays Nothing
-                    ' when its column is NULL or no joined row was found.
+                    ' Bound 54 gives 55 slots, and slots 0 to 53 are used. A slot keeps its start
+                    ' value ("0" for the amounts) when its column is NULL or no joined row was found.
                     Dim WK(54) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        WK(k) = "0"
+                    Next
 
                     ' Only the first joined row is read. The inner join needs all six DIV rows (20
                     ' to 25) for this year, prefecture and insurer. If any of them is missing, or
@@ -323,7 +327,8 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY07031F05 " & ex.Message, ex)
 
         Finally
-            ' This runs on success and on error alike, and it closes the header reader only.
+            If objFPDra1 IsNot Nothing Then objFPDra1.Dispose()
+            ' This runs on success and on error alike, and it closes the readers.
             If Not (objcmd Is Nothing) Then
                 objcmd.Dispose()
             End If

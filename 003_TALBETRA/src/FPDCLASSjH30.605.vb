@@ -98,11 +98,15 @@ Partial Public Class FPDCLASSjH30
                     ' fields 48 and 85 to 92, while the DIV 26 columns fill 47 and 77 to 84.
                     strSQL1 = strSQL1 & " AND t1.DIV=1+26"
 
+                    If objCmd1 IsNot Nothing Then objCmd1.Dispose()
                     objCmd1 = dbj.ExecuteSql2(strSQL1)
 
-                    ' A missing row or a NULL column leaves its slot as Nothing. Decimal.Parse
-                    ' throws on Nothing, so one absent lookup value aborts the whole call.
+                    ' A missing row or a NULL column leaves an amount slot at "0", so an absent
+                    ' lookup value is written as zero.
                     Dim J0000(9) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8}
+                        J0000(k) = "0"
+                    Next
                     ' Only the first matching row is used.
                     If objCmd1.HasRows = True AndAlso objCmd1.Read() = True Then
                         If IsDBNull(objCmd1.Item("t1_J0001")) = False Then : J0000(0) = objCmd1.Item("t1_J0001") : End If
@@ -132,6 +136,7 @@ Partial Public Class FPDCLASSjH30
                     strSQL1 = strSQL1 & " AND t1.HCD=" & NumericLiteral4(objCmd.Item("tb1_HCD"))
                     ' JISY08F32 is matched without a DIV filter, so when several rows exist only
                     ' the first one read is used.
+                    If objCmd1 IsNot Nothing Then objCmd1.Dispose()
                     objCmd1 = dbj.ExecuteSql2(strSQL1)
 
                     Dim J3500(7) As String
@@ -231,6 +236,7 @@ Partial Public Class FPDCLASSjH30
             ' leaves a partial set behind. The original exception is kept as InnerException.
             Throw New Exception("DJOY07031F06 " & ex.Message, ex)
         Finally
+            If objCmd1 IsNot Nothing Then objCmd1.Dispose()
             If Not objCmd Is Nothing Then
                 objCmd.Dispose()
             End If

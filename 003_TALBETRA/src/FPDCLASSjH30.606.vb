@@ -192,6 +192,7 @@ Partial Public Class FPDCLASSjH30
                     strSQL1 = strSQL1 & " AND " & _
                         "t1.DIV=01+28 AND t2.DIV=02+28 AND t3.DIV=03+28 AND t4.DIV=04+28 AND t5.DIV=05+28 AND t6.DIV=06+28"
 
+                    If rs1 IsNot Nothing Then rs1.Dispose()
                     rs1 = dbj.ExecuteSql2(strSQL1)
 
                     ' Six detail rows of nine columns fill slots 0 to 53, in the order the query
@@ -557,6 +558,7 @@ Partial Public Class FPDCLASSjH30
             ' InnerException.
             Throw New Exception(ThisFunc & " " & ex.Message, ex)
         Finally
+            If rs1 IsNot Nothing Then rs1.Dispose()
             If rs IsNot Nothing Then
                 rs.Dispose()
             End If

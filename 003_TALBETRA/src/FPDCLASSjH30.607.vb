@@ -107,8 +107,9 @@ Partial Public Class FPDCLASSjH30
                     ' The detail row is the DIV 36 row for the same year, prefecture and insurer,
                     ' one above the DIV 35 row read by the outer query.
                     SQLtxt1 &= " AND t1.DIV=1+35"
+                    If adoReader1 IsNot Nothing Then adoReader1.Dispose()
                     adoReader1 = dbj.ExecuteSql2(SQLtxt1)
-                    ' Only slots 0 to 8 are filled. A slot stays Nothing when there is no detail
+                    ' Only slots 0 to 8 are filled. A slot keeps its start value when there is no detail
                     ' row or its column is NULL, and the formatting below expects every slot to
                     ' hold a number.
                     Dim t1(9) As String
@@ -147,8 +148,12 @@ Partial Public Class FPDCLASSjH30
                     SQLtxt1 &= " WHERE " _
                              & " t1.NENDO='" & paramNend.ToString("yyyy/MM/dd") & "'" & " AND t1.TCD=" & adoReader("tb1_TCD") _
                              & " AND t1.HCD=" & adoReader("tb1_HCD")
+                    If adoReader1 IsNot Nothing Then adoReader1.Dispose()
                     adoReader1 = dbj.ExecuteSql2(SQLtxt1)
                     Dim t2(7) As String
+                    For k As Integer = 0 To 6
+                        t2(k) = "0"
+                    Next
                     If adoReader1.HasRows AndAlso adoReader1.Read Then
                         If Not IsDBNull(adoReader1("t1_J4501")) Then
                             t2(0) = adoReader1("t1_J4501")
@@ -253,6 +258,7 @@ Partial Public Class FPDCLASSjH30
             ' original exception is kept as the inner one.
             Throw New Exception("DJOY07031F08 " & ex.Message, ex)
         Finally
+            If adoReader1 IsNot Nothing Then adoReader1.Dispose()
             If adoReader IsNot Nothing Then
                 adoReader.Dispose()
             End If

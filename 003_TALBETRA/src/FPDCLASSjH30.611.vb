@@ -194,6 +194,7 @@ Partial Public Class FPDCLASSjH30
                     ' query. Changing one offset moves a whole block of ten values in bToc.
                     SQLstr1 = SQLstr1 & " AND t1.DIV=01+1 AND t2.DIV=02+1 AND t3.DIV=03+1 AND t4.DIV=04+1 AND t5.DIV=05+1 AND t6.DIV=06+1"
 
+                    If DR1 IsNot Nothing Then DR1.Dispose()
                     DR1 = dbj.ExecuteSql2(SQLstr1)
 
                     '退職被保険者等療養給付費交付金　内訳書のセット
@@ -410,6 +411,7 @@ Partial Public Class FPDCLASSjH30
                     ' several rows match, only the first row read supplies J0151.
                     SQLstr1 = SQLstr1 & " WHERE  t1.NENDO='" & wNENDO.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & DR("tb1_TCD") & " AND t1.HCD=" & DR("tb1_HCD") & " AND t1.KBN   = '" & DR("tb1_KBN") & "'"
 
+                    If DR1 IsNot Nothing Then DR1.Dispose()
                     DR1 = dbj.ExecuteSql2(SQLstr1)
                     Dim bTok(1) As String
                     If DR1.HasRows = True Then
@@ -695,7 +697,8 @@ Partial Public Class FPDCLASSjH30
             ' InnerException. Rows added before the failure remain in JISYFDW and OUTCNT.
             Throw New Exception("DJOY070321F01 " & ex.Message, ex)
         Finally
-            ' Only the outer reader is disposed here.
+            If DR1 IsNot Nothing Then DR1.Dispose()
+            ' The readers are disposed here.
             If DR IsNot Nothing Then
                 DR.Dispose()
             End If

@@ -74,11 +74,14 @@ Partial Public Class FPDCLASSjH30
                     ' The main query reads the DIV=8 rows; this fetches the DIV=9 row for the same
                     ' year, prefecture, insurer and category.
                     SqlFM = SqlFM & " AND t1.DIV=1+8"
+                    If readFM IsNot Nothing Then readFM.Dispose()
                     readFM = dbj.ExecuteSql2(SqlFM)
-                    ' Slots stay Nothing when there is no DIV=9 row or when a column is NULL.
-                    ' Decimal.Parse then throws on that slot below, which ends the whole run
-                    ' through the Catch.
+                    ' Amount slots stay "0" when there is no DIV=9 row or when a column is NULL,
+                    ' and are written as zero.
                     Dim TblVal1(10) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9}
+                        TblVal1(k) = "0"
+                    Next
                     If readFM.HasRows Then
                         ' Only the first matching row is read; any further rows are ignored.
                         readFM.Read()
@@ -131,8 +134,12 @@ Partial Public Class FPDCLASSjH30
                     ' Unlike the DIV=9 lookup, this table is not filtered on DIV.
                     SqlFM = SqlFM & " FROM JISY08KF732 As t1"
                     SqlFM = SqlFM & " WHERE " & " t1.NENDO='" & 日付.ToString("yyyy/MM/dd") & "'" & " AND t1.TCD=" & readFDW("tb1_TCD") & " AND t1.HCD=" & readFDW("tb1_HCD") & " AND t1.KBN   = '" & readFDW("tb1_KBN") & "'"
+                    If readFM IsNot Nothing Then readFM.Dispose()
                     readFM = dbj.ExecuteSql2(SqlFM)
                     Dim TblVal2(8) As String
+                    For k As Integer = 0 To 7
+                        TblVal2(k) = "0"
+                    Next
                     If readFM.HasRows Then
                         readFM.Read()
                         If Not IsDBNull(readFM("t1_J1501")) Then
@@ -269,6 +276,7 @@ Partial Public Class FPDCLASSjH30
             ' inner exception.
             Throw New Exception("DJOY070321F02 " & ex.Message, ex)
         Finally
+            If readFM IsNot Nothing Then readFM.Dispose()
             If Not (readFDW Is Nothing) Then
                 readFDW.Dispose()
             End If

@@ -205,6 +205,7 @@ Partial Public Class FPDCLASSjH30
 					SQLcmd1 = SQLcmd1 & " AND t1.DIV=01+10 AND t2.DIV=02+10 AND t3.DIV=03+10 AND t4.DIV=04+10 AND t5.DIV=05+10 AND t6.DIV=06+10"
 
 					' The summary reader dr1 stays open while this second reader runs.
+					If dr2 IsNot Nothing Then dr2.Dispose()
 					dr2 = dbj.ExecuteSql2(SQLcmd1)
 
 					' The layout is AL(10*(n-1)+k) for section n, with k=0 for J0001 and k=1 to 9
@@ -608,6 +609,7 @@ Partial Public Class FPDCLASSjH30
 			' inner exception.
 			Throw New Exception("DJOY070321F03 " & ue.Message, ue)
 		Finally
+			If dr2 IsNot Nothing Then dr2.Dispose()
 			If dr1 Is Nothing = False Then
 				dr1.Dispose()
 			End If

@@ -99,6 +99,7 @@ Partial Public Class FPDCLASSjH30
                     ' Detail rows use DIV 18, the main rows DIV 17.
                     wSQL2 = wSQL2 & " AND" & " t1.DIV=1+17"
 
+                    If RS2 IsNot Nothing Then RS2.Dispose()
                     RS2 = dbj.ExecuteSql2(wSQL2)
                     ' Amount elements keep "0" when there is no detail row or the column is
                     ' NULL.
@@ -134,6 +135,7 @@ Partial Public Class FPDCLASSjH30
                     wSQL2 = wSQL2 & " AND" & " t1.KBN   = '" & RS("tb1_KBN") & "'"
 
 
+                    If RS2 IsNot Nothing Then RS2.Dispose()
                     RS2 = dbj.ExecuteSql2(wSQL2)
                     Dim WK_単突(8) As String
                     For k As Integer = 0 To 7
@@ -271,6 +273,7 @@ Partial Public Class FPDCLASSjH30
             ' the inner one.
             Throw New Exception("DJOY070321F04 " & ex.Message, ex)
         Finally
+            If RS2 IsNot Nothing Then RS2.Dispose()
             ' Closes the main reader on every exit path.
             If Not (RS Is Nothing) Then RS.Dispose()
 

@@ -161,6 +161,7 @@ Partial Public Class FPDCLASSjH30
                     sql2 = sql2 & " AND t5.DIV=05+19"
                     sql2 = sql2 & " AND t6.DIV=06+19"
 
+                    If myReader2 IsNot Nothing Then myReader2.Dispose()
                     myReader2 = dbj.ExecuteSql2(sql2)
 
                     Dim strWork(54) As String
@@ -458,6 +459,7 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             Throw New Exception("DJOY070321F05 " & ex.Message, ex)
         Finally
+            If myReader2 IsNot Nothing Then myReader2.Dispose()
             If myReader IsNot Nothing Then myReader.Dispose()
         End Try
 

@@ -243,6 +243,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY070321F06 " & ex.Message, ex)
 
         Finally
+            If hRow1 IsNot Nothing Then hRow1.Dispose()
             '
             'データリーダークローズ
             'DBAのバッファを空にする

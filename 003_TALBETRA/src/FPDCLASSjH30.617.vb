@@ -66,6 +66,7 @@ Partial Public Class FPDCLASSjH30
                     ' row has DIV 28. These are inner joins, so a row comes back only when all six
                     ' detail rows exist for the same year, prefecture, insurer and KBN.
                     strSQL2 += " AND t1.DIV=01+28 AND t2.DIV=02+28 AND t3.DIV=03+28 AND t4.DIV=04+28 AND t5.DIV=05+28 AND t6.DIV=06+28"
+                    If OdbcDR2 IsNot Nothing Then OdbcDR2.Dispose()
                     OdbcDR2 = dbj.ExecuteSql2(strSQL2)
                     ' The upper bound 54 gives 55 slots, and only 0 to 53 are filled. Detail n,
                     ' column k (k = 0 for J0001, then J0011 to J0019 in select order) lands at
@@ -299,6 +300,7 @@ Partial Public Class FPDCLASSjH30
             ' InnerException.
             Throw New Exception("DJOY070321F07 " & e.Message, e)
         Finally
+            If OdbcDR2 IsNot Nothing Then OdbcDR2.Dispose()
             If OdbcDR IsNot Nothing Then OdbcDR.Dispose()
         End Try
         DJOY070321F07 = True

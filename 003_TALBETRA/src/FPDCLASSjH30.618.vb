@@ -103,6 +103,7 @@ Partial Public Class FPDCLASSjH30
                     ' The DIV 36 row with the same year, prefecture, insurer and KBN supplies the
                     ' second set of J00xx figures.
                     SQLt += " AND t1.DIV=1+35"
+                    If tdr IsNot Nothing Then tdr.Dispose()
                     tdr = dbj.ExecuteSql2(SQLt)
                     ' Only slots 0 to 8 are used. An amount slot keeps "0" when there is no
                     ' matching row or the column is DBNull.
@@ -132,6 +133,7 @@ Partial Public Class FPDCLASSjH30
                         " AND t1.TCD=" & jdr("tb1_TCD") &
                         " AND t1.HCD=" & jdr("tb1_HCD") &
                         " AND t1.KBN   = '" & Replace(CStr(jdr("tb1_KBN")), "'", "''") & "'"
+                    If tdr IsNot Nothing Then tdr.Dispose()
                     tdr = dbj.ExecuteSql2(SQLt)
                     Dim MKJY As String() = New String(7) {}
                     For k As Integer = 0 To 6
@@ -236,7 +238,8 @@ Partial Public Class FPDCLASSjH30
             ' exception. OUTCNT and JISYFDW are not rolled back.
             Throw New Exception("DJOY070321F08 " & ex.Message, ex)
         Finally
-            ' Only the main reader is disposed here.
+            If tdr IsNot Nothing Then tdr.Dispose()
+            ' The readers are disposed here.
             If Not jdr Is Nothing Then jdr.Dispose()
         End Try
 

@@ -95,6 +95,7 @@ Partial Public Class FPDCLASSjH30
                     ' query.
                     w_STRSQL2 += " AND t1.DIV=01+1 AND t2.DIV=02+1 AND t3.DIV=03+1 AND t4.DIV=04+1 AND t5.DIV=05+1 AND t6.DIV=06+1"
                     '
+                    If w_RD2 IsNot Nothing Then w_RD2.Dispose()
                     w_RD2 = dbj.ExecuteSql2(w_STRSQL2)
                     '
                     Dim REC_TOTAL As String() = New String(60) {}
@@ -178,6 +179,7 @@ Partial Public Class FPDCLASSjH30
                     ' queries match the same NENDO value.
                     w_STRSQL2 += " WHERE  t1.NENDO='" & w_TMP_NENDO.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & w_RD("tb1_TCD") & " AND t1.HCD=" & w_RD("tb1_HCD")
                     '
+                    If w_RD2 IsNot Nothing Then w_RD2.Dispose()
                     w_RD2 = dbj.ExecuteSql2(w_STRSQL2)
                     '
                     Dim REC_TOTAL_2(1) As String
@@ -398,6 +400,7 @@ Partial Public Class FPDCLASSjH30
             ' InnerException. This lets the caller see which report step failed and why.
             Throw New Exception("DJOY07032F01 " & e.Message, e)
         Finally
+            If w_RD2 IsNot Nothing Then w_RD2.Dispose()
             ' Finally runs both when control leaves through GoTo RTN and when an exception is
             ' rethrown. So w_RD is disposed on either path.
             If w_RD IsNot Nothing Then

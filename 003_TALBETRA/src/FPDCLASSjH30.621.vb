@@ -105,6 +105,7 @@ Partial Public Class FPDCLASSjH30
                         ' rows describe the same year and insurer.
                         strWK = strWK & " AND t1.DIV=1+8"
 
+                        If myReader08F IsNot Nothing Then myReader08F.Dispose()
                         myReader08F = dbj.ExecuteSql2(strWK)
 
                         ' Only indexes 0 to 9 are filled. An entry stays Nothing when no matching
@@ -136,6 +137,7 @@ Partial Public Class FPDCLASSjH30
                         & " AND t1.TCD=" & .Item("tb1_TCD") _
                         & " AND t1.HCD=" & .Item("tb1_HCD")
 
+                        If myReader08F IsNot Nothing Then myReader08F.Dispose()
                         myReader08F = dbj.ExecuteSql2(strWK)
 
                         ' Only indexes 0 to 7 are filled, and J1507 is not read. Entries stay
@@ -249,6 +251,7 @@ Partial Public Class FPDCLASSjH30
             ' exception. Callers therefore see an exception rather than False.
             Throw New Exception("DJOY07032F02 " & ex.Message, ex)
         Finally
+            If myReader08F IsNot Nothing Then myReader08F.Dispose()
             If myReader08 IsNot Nothing Then
                 myReader08.Dispose()
             End If

@@ -105,11 +105,16 @@ Partial Public Class FPDCLASSjH30
 					' through 06+10). Because t1 to t6 are inner-joined on NENDO, TCD and HCD, a
 					' missing row for any one division returns no row at all, not a partial one.
 					strSQL2 = strSQL2 + " AND t1.DIV=01+10 AND t2.DIV=02+10 AND t3.DIV=03+10 AND t4.DIV=04+10 AND t5.DIV=05+10 AND t6.DIV=06+10"
+					If dbReader2 IsNot Nothing Then dbReader2.Dispose()
 					dbReader2 = dbj.ExecuteSql2(strSQL2)
-					' Declared inside the loop so every insurer starts with 61 Nothing slots (0 to
-					' 60, of which 0 to 59 are used). Values never carry over from the previous
-					' insurer when the divisional query finds nothing or a column is NULL.
+					' Declared inside the loop so every insurer starts with 61 slots (0 to 60, of
+					' which 0 to 59 are used), the amount slots at "0" and the others Nothing.
+					' Values never carry over from the previous insurer when the divisional query
+					' finds nothing or a column is NULL.
 					Dim W(60) As String
+					For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+						W(k) = "0"
+					Next
 					' Only the first joined row is read; if a division has more than one row for
 					' the same key, the rest are ignored.
 					If (dbReader2.HasRows) Then
@@ -364,6 +369,7 @@ Partial Public Class FPDCLASSjH30
 			' unwrapped.
 			Throw New Exception("DJOY07032F03 " & ex.Message, ex)
 		Finally
+			If dbReader2 IsNot Nothing Then dbReader2.Dispose()
 			If dbReader1 IsNot Nothing Then dbReader1.Dispose()
 		End Try
 

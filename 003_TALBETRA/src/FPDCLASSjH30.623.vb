@@ -80,6 +80,7 @@ Partial Public Class FPDCLASSjH30
                     ' for this year, prefecture and insurer, the query returns no row at all.
                     SQLSTR2 += " AND t1.DIV=01+19 AND t2.DIV=02+19 AND t3.DIV=03+19 AND t4.DIV=04+19 AND t5.DIV=05+19 AND t6.DIV=06+19"
 
+                    If MyKeyRecordset IsNot Nothing Then MyKeyRecordset.Dispose()
                     MyKeyRecordset = dbj.ExecuteSql2(SQLSTR2)
                     ' Bounds 0 to 54 give 55 slots; only 0 to 53 are filled. Slot = (table−1)×9 +
                     ' column position, with columns in the order J0001, J0011 to J0015, J0017 to
@@ -464,6 +465,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY07032F05 " & ex.Message, ex)
 
         Finally
+            If MyKeyRecordset IsNot Nothing Then MyKeyRecordset.Dispose()
             If MyRecordset IsNot Nothing Then MyRecordset.Dispose()
         End Try
 

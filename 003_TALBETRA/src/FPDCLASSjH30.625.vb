@@ -97,12 +97,15 @@ Partial Public Class FPDCLASSjH30
                     adoSQL2 = adoSQL2 & " AND t1.DIV=01+28 AND t2.DIV=02+28 AND t3.DIV=03+28 AND t4.DIV=04+28 AND t5.DIV=05+28 AND t6.DIV=06+28"
 
                     ' One breakdown query runs per main row.
+                    If adoR2 IsNot Nothing Then adoR2.Dispose()
                     adoR2 = dbj.ExecuteSql2(adoSQL2)
                     Dim work(54) As String
-                    ' Only the first joined row is read. When the join returns nothing, every work
-                    ' slot stays Nothing, and Decimal.Parse below throws on it, so the whole call
-                    ' fails instead of writing a partial record; a null breakdown column fails the
-                    ' same way.
+                    For Each k0 As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        work(k0) = "0"
+                    Next
+                    ' Only the first joined row is read. When the join returns nothing, every
+                    ' amount slot stays "0" and is written as zero; a null breakdown column is
+                    ' written as zero the same way.
                     If adoR2.Read Then
                         If Not (IsDBNull(adoR2("t1_J0001"))) Then work(0) = adoR2("t1_J0001")
                         If Not (IsDBNull(adoR2("t1_J0011"))) Then work(1) = adoR2("t1_J0011")
@@ -323,6 +326,7 @@ Partial Public Class FPDCLASSjH30
             ' InnerException.
             Throw New Exception("DJOY07032F07 " & ex.Message, ex)
         Finally
+            If adoR2 IsNot Nothing Then adoR2.Dispose()
             If Not adoR1 Is Nothing Then adoR1.Dispose()
         End Try
 

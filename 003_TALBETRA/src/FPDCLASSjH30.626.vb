@@ -64,10 +64,14 @@ Partial Public Class FPDCLASSjH30
                     ' The comparison row is the same year, prefecture and insurer with DIV 36. The
                     ' main rows use DIV 35.
                     strSQL2 = strSQL2 & " AND t1.DIV=1+35"
+                    If dr2 IsNot Nothing Then dr2.Dispose()
                     dr2 = dbj.ExecuteSql2(strSQL2)
-                    ' When no comparison or reference row is found, every slot stays Nothing. Only
+                    ' When no comparison or reference row is found, every amount slot stays "0". Only
                     ' the first matching row is read.
                     Dim GLG(9) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8}
+                        GLG(k) = "0"
+                    Next
                     If dr2.HasRows AndAlso dr2.Read() Then
                         If Not IsDBNull(dr2("t1_J0001")) Then GLG(0) = dr2("t1_J0001")
                         If Not IsDBNull(dr2("t1_J0011")) Then GLG(1) = dr2("t1_J0011")
@@ -84,8 +88,12 @@ Partial Public Class FPDCLASSjH30
                     strSQL2 = strSQL2 & " FROM JISY08F112 As t1"
                     ' Reference figures are not filtered by DIV.
                     strSQL2 = strSQL2 & " WHERE " & " t1.NENDO='" & NENDO.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & dr_Renamed("tb1_TCD") & " AND t1.HCD=" & dr_Renamed("tb1_HCD")
+                    If dr2 IsNot Nothing Then dr2.Dispose()
                     dr2 = dbj.ExecuteSql2(strSQL2)
                     Dim GLA(7) As String
+                    For k As Integer = 0 To 6
+                        GLA(k) = "0"
+                    Next
                     If dr2.HasRows AndAlso dr2.Read() Then
                         If Not IsDBNull(dr2("t1_J4501")) Then GLA(0) = dr2("t1_J4501")
                         If Not IsDBNull(dr2("t1_J4502")) Then GLA(1) = dr2("t1_J4502")
@@ -180,6 +188,7 @@ Partial Public Class FPDCLASSjH30
             ' the inner exception.
             Throw New Exception("DJOY07032F08 " & ex.Message, ex)
         Finally
+            If dr2 IsNot Nothing Then dr2.Dispose()
             ' The main reader is disposed even when a record fails part way through.
             If dr_Renamed IsNot Nothing Then
                 dr_Renamed.Dispose()

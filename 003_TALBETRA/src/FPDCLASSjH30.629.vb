@@ -200,6 +200,7 @@ Partial Public Class FPDCLASSjH30
                                             "t5.DIV=05+1 AND " & _
                                             "t6.DIV=06+1"
 
+                    If OdbcReader_JIHON2 IsNot Nothing Then OdbcReader_JIHON2.Dispose()
                     OdbcReader_JIHON2 = dbj.ExecuteSql2(SQLstmt2)
 
                     ' Dim with bounds runs on every pass of the loop, so each insurer-year starts
@@ -428,6 +429,7 @@ Partial Public Class FPDCLASSjH30
                                             "t1.TCD=" & OdbcReader_JIHON1("tb1_TCD") & " AND " & _
                                             "t1.HCD=" & OdbcReader_JIHON1("tb1_HCD")
 
+                    If OdbcReader_JIHON2 IsNot Nothing Then OdbcReader_JIHON2.Dispose()
                     OdbcReader_JIHON2 = dbj.ExecuteSql2(SQLstmt2)
 
                     Dim Arr_t21(1) As String
@@ -1062,6 +1064,7 @@ Partial Public Class FPDCLASSjH30
             ' as InnerException.
             Throw New Exception("DJOY07033F01 " & ex.Message, ex)
         Finally
+            If OdbcReader_JIHON2 IsNot Nothing Then OdbcReader_JIHON2.Dispose()
             ' JIHON1 is closed here whether or not an exception occurred.
             If OdbcReader_JIHON1 IsNot Nothing Then OdbcReader_JIHON1.Dispose()
         End Try

@@ -110,11 +110,15 @@ Partial Public Class FPDCLASSjH30
                     ' with budget division 8.
                     sql2 &= " AND t1.DIV=1+8"
 
+                    If j200 IsNot Nothing Then j200.Dispose()
                     j200 = dbj.ExecuteSql2(sql2)
 
-                    ' Eleven slots, of which 0 to 9 are used. They stay Nothing when there is no
-                    ' DIV 9 row or a column is NULL.
+                    ' Eleven slots, of which 0 to 9 are used. They keep their start values ("0" for
+                    ' the amounts) when there is no DIV 9 row or a column is NULL.
                     Dim jtemp(10) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9}
+                        jtemp(k) = "0"
+                    Next
 
                     ' Only the first matching row is used.
                     If j200.HasRows AndAlso j200.Read() Then
@@ -174,6 +178,7 @@ Partial Public Class FPDCLASSjH30
                     & " AND " _
                     & "t1.HCD=" & j100("tb1_HCD")
 
+                    If j200 IsNot Nothing Then j200.Dispose()
                     j200 = dbj.ExecuteSql2(sql2)
 
                     ' Nine slots, of which 0 to 7 are used, in the order of the SELECT above.
@@ -311,6 +316,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY07033F02 " & ex.Message, ex)
 
         Finally
+            If j200 IsNot Nothing Then j200.Dispose()
             ' Runs on success and on failure.
             If j100 IsNot Nothing Then j100.Dispose()
         End Try

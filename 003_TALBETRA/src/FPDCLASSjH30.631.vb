@@ -109,6 +109,7 @@ Partial Public Class FPDCLASSjH30
                     ' at all.
                     strSQL2 = strSQL2 & " AND t1.DIV=01+10 AND t2.DIV=02+10 AND t3.DIV=03+10 AND t4.DIV=04+10 AND t5.DIV=05+10 AND t6.DIV=06+10"
 
+                    If dbsyobyo2 IsNot Nothing Then dbsyobyo2.Dispose()
                     dbsyobyo2 = dbj.ExecuteSql2(strSQL2)
                     ' fpdt(60) holds 61 elements, 0 to 60, and only 0 to 59 are filled. Division k
                     ' (t1 to t6) takes slots (k-1)*10 to (k-1)*10+9. The first slot is its J0001
@@ -608,6 +609,7 @@ Partial Public Class FPDCLASSjH30
             ' InnerException so its stack trace survives.
             Throw New Exception("DJOY07033F03 " & ex.Message, ex)
         Finally
+            If dbsyobyo2 IsNot Nothing Then dbsyobyo2.Dispose()
             ' This runs on both success and failure, so the outer reader is released even when an
             ' exception is rethrown.
             If Not dbsyobyo Is Nothing Then dbsyobyo.Dispose()

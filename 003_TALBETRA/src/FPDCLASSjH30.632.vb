@@ -65,6 +65,7 @@ Partial Public Class FPDCLASSjH30
                     ' DIV 17 row.
                     strSQL02 = strSQL02 & " AND t1.DIV=1+17"
 
+                    If objReader2 IsNot Nothing Then objReader2.Dispose()
                     objReader2 = dbj.ExecuteSql2(strSQL02)        '明細検索SQLの発行
 
                     Dim JIS0011() As String '帳票用ワーク
@@ -92,6 +93,7 @@ Partial Public Class FPDCLASSjH30
                     strSQL02 = strSQL02 & " FROM JISY08F32C As t1"
                     strSQL02 = strSQL02 & " WHERE  t1.NENDO='" & DBSDATE.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & objReader1("tb1_TCD") & " AND t1.HCD=" & objReader1("tb1_HCD")
 
+                    If objReader2 IsNot Nothing Then objReader2.Dispose()
                     objReader2 = dbj.ExecuteSql2(strSQL02)        '明細検索SQLの発行
 
                     Dim JIS0012() As String '帳票用ワーク
@@ -200,6 +202,7 @@ Partial Public Class FPDCLASSjH30
             ' inner exception.
             Throw New System.Exception("DJOY07033F04 " & ex.Message, ex)
         Finally
+            If objReader2 IsNot Nothing Then objReader2.Dispose()
             'データリーダーのクローズ
             If Not objReader1 Is Nothing Then
                 objReader1.Dispose()

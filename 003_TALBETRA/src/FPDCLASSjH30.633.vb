@@ -73,6 +73,7 @@ Partial Public Class FPDCLASSjH30
                     MySqlCmd2 += " WHERE t1.NENDO = t2.NENDO AND t1.TCD   = t2.TCD AND t1.HCD   = t2.HCD AND t1.NENDO = t3.NENDO AND t1.TCD   = t3.TCD AND t1.HCD   = t3.HCD AND t1.NENDO = t4.NENDO AND t1.TCD   = t4.TCD AND t1.HCD   = t4.HCD AND t1.NENDO = t5.NENDO AND t1.TCD   = t5.TCD AND t1.HCD   = t5.HCD AND t1.NENDO = t6.NENDO AND t1.TCD   = t6.TCD AND t1.HCD   = t6.HCD AND  t1.NENDO='" & ww年度.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & MySqlDr("tb1_TCD") & " AND t1.HCD=" & MySqlDr("tb1_HCD")
                     MySqlCmd2 += " AND t1.DIV=01+19 AND t2.DIV=02+19 AND t3.DIV=03+19 AND t4.DIV=04+19 AND t5.DIV=05+19 AND t6.DIV=06+19"
 
+                    If MySqlDr2 IsNot Nothing Then MySqlDr2.Dispose()
                     MySqlDr2 = dbj.ExecuteSql2(MySqlCmd2)
 
                     Dim hdata(54) As String
@@ -350,6 +351,7 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             Throw New Exception("DJOY07033F05 " & ex.Message, ex)
         Finally
+            If MySqlDr2 IsNot Nothing Then MySqlDr2.Dispose()
             If MySqlDr IsNot Nothing Then MySqlDr.Dispose()
         End Try
         MyReadFlg = True

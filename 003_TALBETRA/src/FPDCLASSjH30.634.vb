@@ -70,11 +70,14 @@ Partial Public Class FPDCLASSjH30
                     ' Same table, same year and insurer, but DIV 27 instead of 26. These figures
                     ' fill fields 85 to 92.
                     SQL2 += " AND t1.DIV=1+26"
+                    If odrData2 IsNot Nothing Then odrData2.Dispose()
                     odrData2 = dbj.ExecuteSql2(SQL2)
-                    ' Elements stay Nothing when there is no companion row or a column is NULL.
-                    ' The formatting below then passes Nothing to Decimal.Parse, which fails the
-                    ' whole call.
+                    ' Amount elements stay "0" when there is no companion row or a column is
+                    ' NULL, and the formatting below writes zero.
                     Dim 減免特会決算(9) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8}
+                        減免特会決算(k) = "0"
+                    Next
                     ' Only the first matching row is used.
                     If odrData2.HasRows AndAlso odrData2.Read() Then
                         If IsDBNull(odrData2.Item("t1_J0001")) = False Then
@@ -116,8 +119,12 @@ Partial Public Class FPDCLASSjH30
                             & " t1.NENDO='" & wNENDO.ToString("yyyy/MM/dd") & "'" _
                             & " AND t1.TCD=" & odrData.Item("tb1_TCD") _
                             & " AND t1.HCD=" & odrData.Item("tb1_HCD")
+                    If odrData2 IsNot Nothing Then odrData2.Dispose()
                     odrData2 = dbj.ExecuteSql2(SQL2)
                     Dim 減免特会決算_2(7) As String
+                    For k As Integer = 0 To 6
+                        減免特会決算_2(k) = "0"
+                    Next
                     If odrData2.HasRows AndAlso odrData2.Read() Then
                         If IsDBNull(odrData2.Item("t1_J3501")) = False Then
                             減免特会決算_2(0) = odrData2.Item("t1_J3501")
@@ -224,6 +231,7 @@ Partial Public Class FPDCLASSjH30
             ' exception.
             Throw New Exception("DJOY07033F06 " + ex.Message, ex)
         Finally
+            If odrData2 IsNot Nothing Then odrData2.Dispose()
             ' The outer reader is disposed whether the loop completes or throws.
             If odrData IsNot Nothing Then
                 odrData.Dispose()

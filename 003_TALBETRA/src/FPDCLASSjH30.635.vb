@@ -74,6 +74,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' One extra query runs for each selected row, so the cost grows with the
                     ' number of rows.
+                    If cm2 IsNot Nothing Then cm2.Dispose()
                     cm2 = dbj.ExecuteSql2(SQLtxt2)
                     ' Slots are grouped nine per category in join order. The index is (category −
                     ' 1) × 9 + column position, with J0001, J0011–J0015, J0017, J0018 and J0019 at
@@ -307,6 +308,7 @@ Partial Public Class FPDCLASSjH30
             ' exception, so the failing step can still be traced.
             Throw New Exception("DJOY07033F07 " & ex.Message, ex)
         Finally
+            If cm2 IsNot Nothing Then cm2.Dispose()
             If cm1 IsNot Nothing Then cm1.Dispose()
         End Try
         ' This is reached only after every row is written. Failures are rethrown above, so the

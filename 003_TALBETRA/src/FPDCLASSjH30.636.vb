@@ -93,10 +93,14 @@ Partial Public Class FPDCLASSjH30
                     ' 1+35 picks the detail row (DIV 36) that pairs with the DIV 35 summary row of
                     ' the same year, prefecture and insurer.
                     SQL2 &= " AND t1.DIV=1+35"
+                    If rsDtl IsNot Nothing Then rsDtl.Dispose()
                     rsDtl = dbj.ExecuteSql2(SQL2)
 
-                    ' Elements stay Nothing when no detail row exists or a column is NULL.
+                    ' Elements keep their start value when no detail row exists or a column is NULL.
                     Dim vsdjH30(9) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8}
+                        vsdjH30(k) = "0"
+                    Next
 
                     If rsDtl.HasRows = True Then
                         ' Only the first matching row is read; any further rows are ignored.
@@ -144,11 +148,15 @@ Partial Public Class FPDCLASSjH30
                     SQL2 &= " t1.NENDO='" & 年度.ToString("yyyy/MM/dd") & "'"
                     SQL2 &= " AND t1.TCD=" & rsdjH30("tb1_TCD")
                     SQL2 &= " AND t1.HCD=" & rsdjH30("tb1_HCD")
+                    If rsDtl IsNot Nothing Then rsDtl.Dispose()
                     rsDtl = dbj.ExecuteSql2(SQL2)
 
-                    ' Elements stay Nothing when JISY08F32C has no row for this year and insurer
+                    ' Elements keep their start value when JISY08F32C has no row for this year and insurer
                     ' or a column is NULL.
                     Dim vsdjH30_2(7) As String
+                    For k As Integer = 0 To 6
+                        vsdjH30_2(k) = "0"
+                    Next
                     If rsDtl.HasRows = True Then
                         rsDtl.Read()
                         If IsDBNull(rsDtl("t1_J4501")) = False Then
@@ -260,6 +268,7 @@ Partial Public Class FPDCLASSjH30
             ' row matches.
             Throw New Exception("DJOY07033F08 " & ex.Message, ex)
         Finally
+            If rsDtl IsNot Nothing Then rsDtl.Dispose()
             If rsdjH30 IsNot Nothing Then
                 rsdjH30.Dispose()
             End If

@@ -312,6 +312,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY07033F09 " & ex.Message, ex)
 
         Finally
+            If SW IsNot Nothing Then SW.Dispose()
 
             ' Runs even after an exception. With OUTCNT at -1 the writer at 58 has already
             ' created an empty file, so it is deleted instead of being left behind.

@@ -117,6 +117,7 @@ Partial Public Class FPDCLASSjH30
                     ' join returns nothing and all crk amount values keep "0".
                     sSqlStr2 = sSqlStr2 & " AND t1.DIV=01+1 AND t2.DIV=02+1 AND t3.DIV=03+1 AND t4.DIV=04+1 AND t5.DIV=05+1 AND t6.DIV=06+1"
 
+                    If Rs1 IsNot Nothing Then Rs1.Dispose()
                     Rs1 = dbj.ExecuteSql2(sSqlStr2)
 
                     ' Of the 61 slots, 0–59 are used. The index is 10 × (t number − 1) + position,
@@ -204,6 +205,7 @@ Partial Public Class FPDCLASSjH30
                     ' J0151 from this table feeds only field 140.
                     sSqlStr2 = sSqlStr2 & " WHERE " &
                                        " t1.NENDO='" & w対象年度.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & Rs("tb1_TCD") & " AND t1.HCD=" & Rs("tb1_HCD")
+                    If Rs1 IsNot Nothing Then Rs1.Dispose()
                     Rs1 = dbj.ExecuteSql2(sSqlStr2)
 
                     ' Of the two slots, only crl(0) is used. It stays "0" when no JISY08F32D row
@@ -524,6 +526,7 @@ Partial Public Class FPDCLASSjH30
             ' JISYFDW.
             Throw New Exception("DJOY07034F01 " & ex.Message, ex)
         Finally
+            If Rs1 IsNot Nothing Then Rs1.Dispose()
             If Not Rs Is Nothing Then
                 Rs.Dispose()
             End If

@@ -91,10 +91,11 @@ Partial Public Class FPDCLASSjH30
                     SQL_2 += " t1.NENDO='" & 開始年月F1 & "' AND t1.TCD=" & MyOdrTB1("tb1_TCD") & " AND t1.HCD=" & MyOdrTB1("tb1_HCD")
                     ' SQL evaluates 01+10 through 06+10 as 11 through 16, so t1 to t6 are the
                     ' DIV 11 to 16 rows of one year, prefecture and insurer. The join yields a
-                    ' row only when all six exist. If any is missing, every slot of ALL stays
-                    ' Nothing.
+                    ' row only when all six exist. If any is missing, every slot of ALL keeps its
+                    ' start value.
                     SQL_2 += " AND t1.DIV=01+10 AND t2.DIV=02+10 AND t3.DIV=03+10 AND t4.DIV=04+10 AND t5.DIV=05+10 AND t6.DIV=06+10"
 
+                    If MyOdrTB2 IsNot Nothing Then MyOdrTB2.Dispose()
                     MyOdrTB2 = dbj.ExecuteSql2(SQL_2)
 
                     Dim ALL(0 To 60) As String
@@ -394,6 +395,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY07034F03 " & oExcept.Message, oExcept)
 
         Finally
+            If MyOdrTB2 IsNot Nothing Then MyOdrTB2.Dispose()
 
             ' MyOdrTB1 is still Nothing if ExecuteSql2 threw, which is why it is checked
             ' before Dispose.

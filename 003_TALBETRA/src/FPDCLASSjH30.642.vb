@@ -89,6 +89,7 @@ Partial Public Class FPDCLASSjH30
                     ' prefecture and insurer as the division-17 row.
                     SQL += " AND t1.DIV=1+17"
 
+                    If da2 IsNot Nothing Then da2.Dispose()
                     da2 = dbj.ExecuteSql2(SQL)
 
 
@@ -139,6 +140,7 @@ Partial Public Class FPDCLASSjH30
                     SQL += " FROM JISY08F32D As t1"
                     SQL = SQL & " WHERE  t1.NENDO='" & wkDate.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & da1("tb1_TCD") & " AND t1.HCD=" & da1("tb1_HCD")
 
+                    If da2 IsNot Nothing Then da2.Dispose()
                     da2 = dbj.ExecuteSql2(SQL)
 
 
@@ -257,6 +259,7 @@ Partial Public Class FPDCLASSjH30
             ' exception.
             Throw New Exception("DJOY07034F04 " & ex.Message, ex)
         Finally
+            If da2 IsNot Nothing Then da2.Dispose()
             If da1 IsNot Nothing Then
                 da1.Dispose()
             End If

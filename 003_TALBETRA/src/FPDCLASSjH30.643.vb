@@ -75,9 +75,13 @@ Partial Public Class FPDCLASSjH30
                     ' The 第１表 figures come from the DIV 27 row of the same table, while the outer
                     ' row is DIV 26.
                     strSQL2 = strSQL2 & " AND t1.DIV=1+26"
+                    If dbReader2 IsNot Nothing Then dbReader2.Dispose()
                     dbReader2 = dbj.ExecuteSql2(strSQL2)
-                    ' A slot stays Nothing when there is no matching row or the column is null.
+                    ' A slot keeps its start value when there is no matching row or the column is null.
                     Dim t1ary(9) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8}
+                        t1ary(k) = "0"
+                    Next
                     If dbReader2.HasRows = True AndAlso dbReader2.Read() Then
                         If IsDBNull(dbReader2("t1_J0001")) = False Then t1ary(0) = dbReader2("t1_J0001")
                         If IsDBNull(dbReader2("t1_J0011")) = False Then t1ary(1) = dbReader2("t1_J0011")
@@ -99,8 +103,12 @@ Partial Public Class FPDCLASSjH30
                     strSQL2 = strSQL2 & " WHERE  t1.NENDO='" & u年度.ToString("yyyy/MM/dd") & "'" _
                          & " AND t1.TCD=" & dbReader1("tb1_TCD") _
                          & " AND t1.HCD=" & dbReader1("tb1_HCD")
+                    If dbReader2 IsNot Nothing Then dbReader2.Dispose()
                     dbReader2 = dbj.ExecuteSql2(strSQL2)
                     Dim t3ary(7) As String
+                    For k As Integer = 0 To 6
+                        t3ary(k) = "0"
+                    Next
                     If dbReader2.HasRows = True AndAlso dbReader2.Read() Then
                         If IsDBNull(dbReader2("t1_J3501")) = False Then t3ary(0) = dbReader2("t1_J3501")
                         If IsDBNull(dbReader2("t1_J3502")) = False Then t3ary(1) = dbReader2("t1_J3502")
@@ -196,6 +204,7 @@ Partial Public Class FPDCLASSjH30
             ' inner exception.
             Throw New Exception("DJOY07034F06 " & ex.Message, ex)
         Finally
+            If dbReader2 IsNot Nothing Then dbReader2.Dispose()
             If dbReader1 IsNot Nothing Then
                 dbReader1.Dispose()
             End If

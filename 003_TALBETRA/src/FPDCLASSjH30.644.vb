@@ -121,6 +121,7 @@ Partial Public Class FPDCLASSjH30
                     ' so a row comes back only when all six DIV rows exist for the same NENDO, TCD
                     ' and HCD.
                     sql_cmd2 = sql_cmd2 + " AND t1.DIV=01+28 AND t2.DIV=02+28 AND t3.DIV=03+28 AND t4.DIV=04+28 AND t5.DIV=05+28 AND t6.DIV=06+28"
+                    If objReader2 IsNot Nothing Then objReader2.Dispose()
                     objReader2 = dbj.ExecuteSql2(sql_cmd2)
                     ' strDATA is declared inside the loop, so no value carries over from the
                     ' previous row. Slots 0 to 53 hold t1 to t6 in blocks of nine, in the order
@@ -491,6 +492,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY07034F07 " & ex.Message, ex)
 
         Finally
+            If objReader2 IsNot Nothing Then objReader2.Dispose()
             ' This runs on both success and failure, so the first reader is released even when a
             ' field conversion throws.
             If objReader1 IsNot Nothing Then

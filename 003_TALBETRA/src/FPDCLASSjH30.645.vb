@@ -245,6 +245,7 @@ Partial Public Class FPDCLASSjH30
             ' original exception kept as inner.
             Throw New Exception("DJOY07034F08 " & ex.Message, ex)
         Finally
+            If readerJY IsNot Nothing Then readerJY.Dispose()
 
             If Not (readerJU) Is Nothing Then
                 readerJU.Dispose()

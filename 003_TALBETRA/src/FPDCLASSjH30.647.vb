@@ -617,6 +617,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY07035 " & ee.Message, ee)
 
         Finally
+            If strstream IsNot Nothing Then strstream.Dispose()
 
             ' Runs on error as well. A run that wrote no rows leaves no file behind. Otherwise the
             ' rows written are added to the running total JISCNT, even when an exception is on its

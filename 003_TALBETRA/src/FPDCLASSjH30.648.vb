@@ -109,6 +109,7 @@ Partial Public Class FPDCLASSjH30
                     ' insurer.
                     TBLNAME = TBLNAME + " AND t1.DIV=01+1 AND t2.DIV=02+1 AND t3.DIV=03+1 AND t4.DIV=04+1 AND t5.DIV=05+1 AND t6.DIV=06+1"
 
+                    If rs1 IsNot Nothing Then rs1.Dispose()
                     rs1 = dbj.ExecuteSql2(TBLNAME)
 
                     ' The buffer is reset for each outer row so one insurer's values cannot carry
@@ -191,6 +192,7 @@ Partial Public Class FPDCLASSjH30
                     ' row. When no row is found, JBUFFC(0) stays Nothing.
                     TBLNAME = TBLNAME & " WHERE  t1.NENDO='" & xNendo.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & rs("tb1_TCD") & " AND t1.HCD=" & rs("tb1_HCD") & ""
 
+                    If rs1 IsNot Nothing Then rs1.Dispose()
                     rs1 = dbj.ExecuteSql2(TBLNAME)
 
                     ' This buffer is reset for each outer row for the same reason as JBUFFA. Only
@@ -412,6 +414,7 @@ Partial Public Class FPDCLASSjH30
             ' InnerException. Records built before the failure remain in JISYFDW and OUTCNT.
             Throw New Exception("DJOY07035F01 " & ex.Message, ex)
         Finally
+            If rs1 IsNot Nothing Then rs1.Dispose()
             If rs IsNot Nothing Then
                 rs.Dispose()
             End If

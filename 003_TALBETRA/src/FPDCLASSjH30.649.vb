@@ -125,6 +125,7 @@ Partial Public Class FPDCLASSjH30
                     ' SQL evaluates 1+8 to 9, so this child row has DIV 9 while the header row has
                     ' DIV 8.
                     strSELECT = strSELECT & " AND t1.DIV=1+8"
+                    If datardr2 IsNot Nothing Then datardr2.Dispose()
                     datardr2 = dbj.ExecuteSql2(strSELECT)
 
                     ' When the child query returns no rows, the teikei slots stay Nothing.
@@ -288,6 +289,7 @@ Partial Public Class FPDCLASSjH30
             ' InnerException.
             Throw New Exception("DJOY07035F02 " & ex.Message, ex)
         Finally
+            If datardr2 IsNot Nothing Then datardr2.Dispose()
             ' Finally runs on success and on failure, so the header reader is released either way.
             If (datardr Is Nothing) = False Then datardr.Dispose()
         End Try

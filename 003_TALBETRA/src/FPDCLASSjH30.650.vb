@@ -108,6 +108,7 @@ Partial Public Class FPDCLASSjH30
                     w_SQL2 = w_SQL2 & " AND t1.DIV=01+10"
                     w_SQL2 = w_SQL2 & " AND t2.DIV=02+10 AND t3.DIV=03+10 AND t4.DIV=04+10 AND t5.DIV=05+10 AND t6.DIV=06+10"
 
+                    If adoRs2 IsNot Nothing Then adoRs2.Dispose()
                     adoRs2 = dbj.ExecuteSql2(w_SQL2)
 
                     Dim wData(60) As String
@@ -543,6 +544,7 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             Throw New Exception("DJOY07035F03 " & ex.Message, ex)
         Finally
+            If adoRs2 IsNot Nothing Then adoRs2.Dispose()
             If adoRs IsNot Nothing Then
                 adoRs.Dispose()
             End If

@@ -85,6 +85,7 @@ Partial Public Class FPDCLASSjH30
                     & " AND t1.HCD=" & myAdapter("tb1_HCD") _
                     & " AND t1.DIV=1+17"
 
+                    If myAdapter2 IsNot Nothing Then myAdapter2.Dispose()
                     myAdapter2 = dbj.ExecuteSql2(strSQL2)
                     ' A fresh array for each outer row, so values from the previous insurer cannot
                     ' carry over when a query returns no row or a column is null.
@@ -114,6 +115,7 @@ Partial Public Class FPDCLASSjH30
                     + "AND t1.TCD=" & myAdapter("tb1_TCD") _
                     & " AND t1.HCD=" & myAdapter("tb1_HCD")
 
+                    If myAdapter2 IsNot Nothing Then myAdapter2.Dispose()
                     myAdapter2 = dbj.ExecuteSql2(strSQL2)
                     ' Preserve keeps slots 0 to 9 from the DIV 18 row. Slots 10 to 17 take the
                     ' eight JISY08F32A columns in select order, and J2507 is not read.
@@ -226,6 +228,7 @@ Partial Public Class FPDCLASSjH30
             ' The original exception is kept as the inner exception.
             Throw New Exception("DJOY07035F04 " & ex.Message, ex)
         Finally
+            If myAdapter2 IsNot Nothing Then myAdapter2.Dispose()
             ' Closes the outer reader whether the loop finished or threw.
             If myAdapter IsNot Nothing Then myAdapter.Dispose()
         End Try

@@ -128,6 +128,7 @@ Partial Public Class FPDCLASSjH30
 
                         ' Runs once per totals row, so the database is queried 1 + N times for N
                         ' records.
+                        If odReader2 IsNot Nothing Then odReader2.Dispose()
                         odReader2 = dbj.ExecuteSql2(strsqlT)
 
                         ' 54 used slots, 0..53, in six blocks of nine, one block per breakdown
@@ -694,7 +695,8 @@ Partial Public Class FPDCLASSjH30
             ' failing query or field can still be traced.
             Throw New Exception("DJOY07035F05 " & ex.Message, ex)
         Finally
-            ' Only the outer reader is released here.
+            If odReader2 IsNot Nothing Then odReader2.Dispose()
+            ' The readers are released here.
             If odReader IsNot Nothing Then
                 odReader.Dispose()
             End If

@@ -70,6 +70,7 @@ Partial Public Class FPDCLASSjH30
 
                     SQLtxt2 = SQLtxt2 & " AND t1.DIV=1+26"
 
+                    If jisy08Cn2 IsNot Nothing Then jisy08Cn2.Dispose()
                     jisy08Cn2 = dbj.ExecuteSql2(SQLtxt2)
                     '-------------------------------------------------------------------------------
                     Dim kijyun_0 As String() = New String(9) {}
@@ -103,6 +104,7 @@ Partial Public Class FPDCLASSjH30
                         & " AND t1.TCD=" & jisy08Cn("tb1_TCD") _
                         & " AND t1.HCD=" & jisy08Cn("tb1_HCD")
 
+                    If jisy08Cn2 IsNot Nothing Then jisy08Cn2.Dispose()
                     jisy08Cn2 = dbj.ExecuteSql2(SQLtxt2)
                     '-------------------------------------------------------------------------------
                     Dim kijyun_1 As String() = New String(7) {}
@@ -280,6 +282,7 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             Throw New Exception("DJOY07035F06 " & ex.Message, ex)
         Finally
+            If jisy08Cn2 IsNot Nothing Then jisy08Cn2.Dispose()
             If jisy08Cn IsNot Nothing Then jisy08Cn.Dispose()
         End Try
 

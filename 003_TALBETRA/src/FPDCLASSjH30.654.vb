@@ -111,6 +111,7 @@ Partial Public Class FPDCLASSjH30
                     ' if any one of the six rows is missing, the query returns nothing.
                     SQL &= " AND t1.DIV=01+28 AND t2.DIV=02+28 AND t3.DIV=03+28 AND t4.DIV=04+28 AND t5.DIV=05+28 AND t6.DIV=06+28"
 
+                    If READ_JISY08F IsNot Nothing Then READ_JISY08F.Dispose()
                     READ_JISY08F = dbj.ExecuteSql2(SQL)
                     ' New String(54) gives 55 slots, 0 to 54, and only 0 to 53 are filled. Slot =
                     ' 9 × (table number − 1) + column position. Columns run J0001=0, J0011=1,
@@ -536,6 +537,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY07035F07 " & ex.Message, ex)
 
         Finally
+            If READ_JISY08F IsNot Nothing Then READ_JISY08F.Dispose()
 
             ' This runs on both the normal exit and the exception path, so the outer reader is
             ' closed before the caller sees the result.

@@ -260,6 +260,7 @@ Partial Public Class FPDCLASSjH30
             ' InnerException.
             Throw New Exception("DJOY07035F08 " & ex.Message, ex)
         Finally
+            If myReader2 IsNot Nothing Then myReader2.Dispose()
             ' Finally runs on both the normal and the rethrow path, so the outer reader is
             ' released either way.
             If myReader IsNot Nothing Then

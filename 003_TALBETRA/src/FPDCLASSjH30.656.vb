@@ -199,6 +199,7 @@ Partial Public Class FPDCLASSjH30
             ' InnerException.
             Throw New Exception("DJOY07035F09 " & ex.Message, ex)
         Finally
+            If oSWFILE IsNot Nothing Then oSWFILE.Dispose()
             '該当データがない場合ファイルを削除
             If OUTCNT = -1 And File.Exists(gPATH) Then
                 ' Finally runs whether or not an error was rethrown.

@@ -744,6 +744,7 @@ Partial Public Class FPDCLASSjH30
             ' the inner exception.
             Throw New Exception("DJOY07036 " & ex.Message, ex)
         Finally
+            If Outf IsNot Nothing Then Outf.Dispose()
             ' Deletes the file when no row was written, including when the query returned nothing.
             ' If a failure comes after at least one row, OUTCNT is nonzero, so the partial file
             ' stays and its rows are still added to JISCNT.

@@ -148,9 +148,10 @@ Partial Public Class FPDCLASSjH30
                     ' The database evaluates 01+1 through 06+1, so aliases t1 to t6 are the rows
                     ' with DIV 2 to 7 for the same year, prefecture and insurer. These are inner
                     ' joins. If any one of the six DIV rows is missing, no row comes back and
-                    ' every slot of MVQTY2T stays Nothing.
+                    ' every slot of MVQTY2T keeps its start value.
                     SQLtxtT += " AND t1.DIV=01+1 AND t2.DIV=02+1 AND t3.DIV=03+1 AND t4.DIV=04+1 AND t5.DIV=05+1 AND t6.DIV=06+1"
 
+                    If odrT IsNot Nothing Then odrT.Dispose()
                     odrT = dbj.ExecuteSql2(SQLtxtT) 'SqlCommand（SELECT用)の作成
 
                     ' Upper bound 60 gives 61 slots. Slot = (alias number - 1) × 10 + position,
@@ -368,6 +369,7 @@ Partial Public Class FPDCLASSjH30
                               & " t1.TCD=" & odrS("tb1_TCD") & " AND" _
                               & " t1.HCD=" & odrS("tb1_HCD") & ""
 
+                    If odrT IsNot Nothing Then odrT.Dispose()
                     odrT = dbj.ExecuteSql2(SQLtxtT) 'SqlCommand（SELECT用)の作成
                     ' Only slot 0 is used.
                     Dim MVQTY4T(1) As String             '数量
@@ -761,6 +763,7 @@ Partial Public Class FPDCLASSjH30
             ' as the inner one.
             Throw New Exception("DJOY07036F01 " & ex.Message, ex)
         Finally
+            If odrT IsNot Nothing Then odrT.Dispose()
             ' odrS is still Nothing if ExecuteSql2 threw before returning, which is why it is
             ' checked before Dispose.
             If odrS IsNot Nothing Then

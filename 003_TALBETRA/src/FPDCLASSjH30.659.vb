@@ -89,8 +89,9 @@ Partial Public Class FPDCLASSjH30
                     ' HCD. Only the first matching row is read.
                     SQLw = SQLw & " AND t1.DIV=1+8"
 
+                    If OdbcReader1 IsNot Nothing Then OdbcReader1.Dispose()
                     OdbcReader1 = dbj.ExecuteSql2(SQLw)
-                    ' An entry stays Nothing when the query returns no row or the column is NULL.
+                    ' An entry keeps its start value when the query returns no row or the column is NULL.
                     ' The formatting of fields 86-94 parses every entry as a number, so each one
                     ' must be present and numeric.
                     Dim ans1(10) As String
@@ -118,6 +119,7 @@ Partial Public Class FPDCLASSjH30
                                 & " AND t1.TCD=" & OdbcReader("tb1_TCD") _
                                 & " AND t1.HCD=" & OdbcReader("tb1_HCD")
 
+                    If OdbcReader1 IsNot Nothing Then OdbcReader1.Dispose()
                     OdbcReader1 = dbj.ExecuteSql2(SQLw)
                     ' Same rule as ans1. These eight values feed fields 95-102 in order.
                     Dim ans(8) As String
@@ -227,7 +229,8 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY07036F02 " & Excep.Message, Excep)
 
         Finally
-            ' Only the outer reader is disposed here.
+            If OdbcReader1 IsNot Nothing Then OdbcReader1.Dispose()
+            ' The readers are disposed here.
             If OdbcReader IsNot Nothing Then
                 OdbcReader.Dispose()
             End If

@@ -143,6 +143,7 @@ Partial Public Class FPDCLASSjH30
                     ' numbered _1 to _6 below. Because these are inner joins, all six rows must
                     ' exist for the record or the query returns nothing.
                     SHUKEISTR &= " AND t1.DIV=01+10 AND t2.DIV=02+10 AND t3.DIV=03+10 AND t4.DIV=04+10 AND t5.DIV=05+10 AND t6.DIV=06+10"
+                    If drSHUKEIV IsNot Nothing Then drSHUKEIV.Dispose()
                     drSHUKEIV = dbj.ExecuteSql2(SHUKEISTR, True)
                     ' WK_COLM(60) holds 61 slots. Slots 0 to 59 are used, ten per category in the
                     ' order J0001, then J0011 to J0019. A null column leaves its slot as Nothing.
@@ -526,6 +527,7 @@ Partial Public Class FPDCLASSjH30
             ' inner exception.
             Throw New Exception("DJOY07036F03 " & ex.Message, ex)
         Finally
+            If drSHUKEIV IsNot Nothing Then drSHUKEIV.Dispose()
             ' drJISY is disposed whether the loop ends normally or by exception.
             If Not drJISY Is Nothing Then
                 drJISY.Dispose()

@@ -90,6 +90,7 @@ Partial Public Class FPDCLASSjH30
                     ' 1+17 selects the DIV 18 row for the same year, prefecture and insurer as the
                     ' DIV 17 row being read.
                     wSql &= " AND t1.DIV=1+17"
+                    If ds2 IsNot Nothing Then ds2.Dispose()
                     ds2 = dbj.ExecuteSql2(wSql)
                     ' New String(10) has 11 elements (0 to 10), and only 0 to 9 are filled. G2
                     ' below has 9, and only 0 to 7 are filled.
@@ -132,6 +133,7 @@ Partial Public Class FPDCLASSjH30
                     ' This lookup has no DIV filter, and only its first row is read.
                     wSql &= " FROM JISY08F32B As t1"
                     wSql &= " WHERE  t1.NENDO='" & wNENDO.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & ds1("tb1_TCD") & " AND t1.HCD=" & ds1("tb1_HCD")
+                    If ds2 IsNot Nothing Then ds2.Dispose()
                     ds2 = dbj.ExecuteSql2(wSql)
                     Dim G2 As String() = New String(8) {}
                     If ds2.HasRows = True AndAlso ds2.Read = True Then
@@ -247,6 +249,7 @@ Partial Public Class FPDCLASSjH30
             ' the inner exception.
             Throw New Exception("DJOY07036F04 " & ex.Message, ex)
         Finally
+            If ds2 IsNot Nothing Then ds2.Dispose()
             If Not ds1 Is Nothing Then
                 ds1.Dispose()
             End If

@@ -155,8 +155,12 @@ Partial Public Class FPDCLASSjH30
                     ' six details. The index is (n−1)*9 plus the column position. For example,
                     ' t3_J0013 is 2*9 + 3 = 21.
                     Dim strArray(54) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        strArray(k) = "0"
+                    Next
 
                     ' One extra query is issued per summary row, while rs is still open.
+                    If rs2 IsNot Nothing Then rs2.Dispose()
                     rs2 = dbj.ExecuteSql2(W_SQL) '集計データの抽出
                     ' Only the first joined row is used. Duplicate detail rows for one division
                     ' would multiply the join, and the extra rows are ignored.
@@ -419,7 +423,8 @@ Partial Public Class FPDCLASSjH30
             ' for them, are not rolled back.
             Throw New Exception("DJOY07036F05 " & ex.Message, ex)
         Finally
-            ' Only the outer reader is disposed here.
+            If rs2 IsNot Nothing Then rs2.Dispose()
+            ' The readers are disposed here.
             If rs IsNot Nothing Then rs.Dispose()
         End Try
         DJOY07036F05 = True

@@ -144,6 +144,7 @@ Partial Public Class FPDCLASSjH30
                     ' on the same year, prefecture and insurer.
                     mySql = mySql & " AND t1.DIV=1+26"
 
+                    If myReader2 IsNot Nothing Then myReader2.Dispose()
                     myReader2 = dbj.ExecuteSql2(mySql)
 
                     ' Ten slots, of which 0 to 8 are used. When there is no comparison row or a
@@ -190,6 +191,7 @@ Partial Public Class FPDCLASSjH30
                          & " AND t1.HCD=" & myReader1("tb1_HCD")
 
 
+                    If myReader2 IsNot Nothing Then myReader2.Dispose()
                     myReader2 = dbj.ExecuteSql2(mySql)
 
                     ' Eight slots, of which 0 to 6 are used, with the same Nothing rule as cy.
@@ -321,6 +323,7 @@ Partial Public Class FPDCLASSjH30
             ' inner exception.
             Throw New Exception("DJOY07036F06 " & ex.Message, ex)
         Finally
+            If myReader2 IsNot Nothing Then myReader2.Dispose()
             ' myReader1 is disposed whether the loop finished or threw.
             If myReader1 Is Nothing Then
             Else

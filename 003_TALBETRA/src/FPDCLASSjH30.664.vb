@@ -172,6 +172,7 @@ Partial Public Class FPDCLASSjH30
                             & " AND" _
                             & " t1.DIV=01+28 AND t2.DIV=02+28 AND t3.DIV=03+28 AND t4.DIV=04+28 AND t5.DIV=05+28 AND t6.DIV=06+28"
 
+                If rs_tb1_2 IsNot Nothing Then rs_tb1_2.Dispose()
                 rs_tb1_2 = dbj.ExecuteSql2(SELECTSTR)
 
 
@@ -593,6 +594,7 @@ Partial Public Class FPDCLASSjH30
             ' exception. A failure on any row ends the whole run.
             Throw New Exception("DJOY07036F07 " & ex.Message, ex)
         Finally
+            If rs_tb1_2 IsNot Nothing Then rs_tb1_2.Dispose()
             ' The main reader is disposed on both success and failure.
             If rs_tb1 IsNot Nothing Then
                 rs_tb1.Dispose()

@@ -96,6 +96,7 @@ Partial Public Class FPDCLASSjH30
                     ' and insurer as the DIV 35 row.
                     SQL2 = SQL2 & " AND t1.DIV=1+35"
 
+                    If rs2 IsNot Nothing Then rs2.Dispose()
                     rs2 = dbj.ExecuteSql2(SQL2)
 
                     ' This array has slots 0 to 9, but only 0 to 8 are filled. When the companion
@@ -154,6 +155,7 @@ Partial Public Class FPDCLASSjH30
                           " AND " &
                           "t1.HCD=" & rs("tb1_HCD")
 
+                    If rs2 IsNot Nothing Then rs2.Dispose()
                     rs2 = dbj.ExecuteSql2(SQL2)
 
                     Dim w保険者負担割合等2(7) As String
@@ -270,7 +272,8 @@ Partial Public Class FPDCLASSjH30
             ' only as this exception.
             Throw New Exception("DJOY07036F08 " & ex.Message, ex)
         Finally
-            ' Only the outer reader is disposed here.
+            If rs2 IsNot Nothing Then rs2.Dispose()
+            ' The readers are disposed here.
             If rs Is Nothing = False Then
                 rs.Dispose()
             End If

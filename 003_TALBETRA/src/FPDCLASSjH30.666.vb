@@ -556,6 +556,7 @@ Partial Public Class FPDCLASSjH30
             ' as the inner exception.
             Throw New Exception("DJOY07036F09 " & ex.Message, ex)
         Finally
+            If sw03 IsNot Nothing Then sw03.Dispose()
 
             ' With no records, the empty file just created is removed. The Finally block also runs
             ' after a failure, so this check applies on both paths.

@@ -407,6 +407,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY07041 " + ex.Message, ex)
 
         Finally
+            If file IsNot Nothing Then file.Dispose()
             ' When no row was written, the file is removed so that no empty report remains. This
             ' also covers a failure before the first row. When at least one row was written, the
             ' count is added to JISCNT even if a later row failed.

@@ -533,6 +533,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY070411 " & ex.Message, ex)
 
         Finally
+            If OutBF IsNot Nothing Then OutBF.Dispose()
 
             If OUTCNT = 0 And (IO.File.Exists(gPATH)) Then
                 File.Delete(gPATH)

@@ -99,6 +99,7 @@ Partial Public Class FPDCLASSjH30
                     ' comes back and every JBUF slot stays Nothing.
                     SQLSTR1 &= " AND t1.DIV=01+1 AND t2.DIV=02+1 AND t3.DIV=03+1 AND t4.DIV=04+1 AND t5.DIV=05+1 AND t6.DIV=06+1"
 
+                    If dbReader1 IsNot Nothing Then dbReader1.Dispose()
                     dbReader1 = dbj.ExecuteSql2(SQLSTR1)
 
                     ' Indexes 0 to 60 exist, but only 0 to 59 are filled. A slot left Nothing
@@ -421,6 +422,7 @@ Partial Public Class FPDCLASSjH30
             ' as InnerException.
             Throw New Exception("DJOY070411F01 " & ex.Message, ex)
         Finally
+            If dbReader1 IsNot Nothing Then dbReader1.Dispose()
             ' This runs on every exit, including the rethrow, and disposes the outer reader.
             If IsNothing(dbReader) = False Then
                 dbReader.Dispose()

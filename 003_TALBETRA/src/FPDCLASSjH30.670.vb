@@ -119,6 +119,7 @@ Partial Public Class FPDCLASSjH30
                     ' JISY08KF742 below is not filtered on DIV.
                     strSQL1 += " AND t1.DIV=1+8"
 
+                    If dr1 IsNot Nothing Then dr1.Dispose()
                     dr1 = dbj.ExecuteSql2(strSQL1)
                     ' When no DIV 9 row exists, or an amount column is NULL, the slot keeps "0"
                     ' and is written as zero.
@@ -157,6 +158,7 @@ Partial Public Class FPDCLASSjH30
                              & " t1.TCD=" & dr("tb1_TCD") & " AND t1.HCD=" & dr("tb1_HCD") _
                              & " AND t1.KBN   = '" & Replace(CStr(dr("tb1_KBN")), "'", "''") & "'"
 
+                    If dr1 IsNot Nothing Then dr1.Dispose()
                     dr1 = dbj.ExecuteSql2(strSQL1)
 
                     ' Slots are filled in select order. J1507 is not read, so slots 6 and 7 hold
@@ -271,6 +273,7 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             Throw New Exception("DJOY070411F02 " + ex.Message, ex)
         Finally
+            If dr1 IsNot Nothing Then dr1.Dispose()
             If dr IsNot Nothing Then
                 dr.Dispose()
             End If

@@ -93,6 +93,7 @@ Partial Public Class FPDCLASSjH30
                     WW_SQL2 = WW_SQL2 & " AND t1.DIV=1+17"
 
 
+                    If WwReader2 IsNot Nothing Then WwReader2.Dispose()
                     WwReader2 = dbj.ExecuteSql2(WW_SQL2)
                     ' J1 holds indices 0 to 10, of which 0 to 9 are used. J2 below likewise uses 0
                     ' to 7, and since there is no J2507, index 6 holds J2508.
@@ -119,8 +120,12 @@ Partial Public Class FPDCLASSjH30
                     ' Unlike the JISY08KF741 lookup, this one has no DIV condition.
                     WW_SQL2 = WW_SQL2 & " WHERE " & " t1.NENDO='" & WW_NENDO.ToString("yyyy/MM/dd") & "'" & " AND" & " t1.TCD=" & WwReader1("tb1_TCD") & " AND" & " t1.HCD=" & WwReader1("tb1_HCD") & " AND" & " t1.KBN   = '" & Replace(WwReader1("tb1_KBN").ToString(), "'", "''") & "'"
 
+                    If WwReader2 IsNot Nothing Then WwReader2.Dispose()
                     WwReader2 = dbj.ExecuteSql2(WW_SQL2)
                     Dim J2(8) As String
+                    For k As Integer = 0 To 7
+                        J2(k) = "0"
+                    Next
                     If WwReader2.HasRows = True Then
                         WwReader2.Read()
                         If Not IsDBNull(WwReader2("t1_J2501")) Then J2(0) = WwReader2("t1_J2501")
@@ -226,6 +231,7 @@ Partial Public Class FPDCLASSjH30
             ' message gains the method name and the original exception is kept as InnerException.
             Throw New Exception("DJOY070411F04 " + ex.Message, ex)
         Finally
+            If WwReader2 IsNot Nothing Then WwReader2.Dispose()
             If WwReader1 Is Nothing = False Then
                 WwReader1.Dispose()
             End If

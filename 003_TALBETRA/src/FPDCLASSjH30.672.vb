@@ -115,6 +115,7 @@ Partial Public Class FPDCLASSjH30
 
 
                     ' レコードセットの取得
+                    If MyTbl2 IsNot Nothing Then MyTbl2.Dispose()
                     MyTbl2 = dbj.ExecuteSql2(SQL_txt2)
 
                     ' Bounds 0 to 54 give 55 slots, of which 0 to 53 are used. A new array is made
@@ -742,6 +743,7 @@ Partial Public Class FPDCLASSjH30
             ' InnerException.
             Throw New Exception("DJOY070411F05 " & ex.Message, ex)
         Finally
+            If MyTbl2 IsNot Nothing Then MyTbl2.Dispose()
             ' MyTbl is disposed whether or not the loop completed.
             If (MyTbl Is Nothing) = False Then
                 MyTbl.Dispose()

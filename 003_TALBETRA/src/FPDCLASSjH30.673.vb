@@ -267,6 +267,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY070411F06 " & ex.Message, ex)
 
         Finally
+            If rsW1 IsNot Nothing Then rsW1.Dispose()
             If Not rsj Is Nothing Then
                 rsj.Dispose()
             End If

@@ -165,6 +165,7 @@ Partial Public Class FPDCLASSjH30
                     wk_Sql += " AND t5.DIV=05+28"
                     wk_Sql += " AND t6.DIV=06+28"
 
+                    If dr IsNot Nothing Then dr.Dispose()
                     dr = dbj.ExecuteSql2(wk_Sql)
 
                     ' The array has 55 slots and uses 0 to 53. Section k, column j (J0001, J0011
@@ -416,6 +417,7 @@ Partial Public Class FPDCLASSjH30
             ' InnerException.
             Throw New Exception("DJOY070411F07 " & ex.Message, ex)
         Finally
+            If dr IsNot Nothing Then dr.Dispose()
             If dr広域 IsNot Nothing Then dr広域.Dispose()
         End Try
         Return True

@@ -126,9 +126,10 @@ Partial Public Class FPDCLASSjH30
                     ' DIV 36 instead of DIV 35.
                     SQL1 = SQL1 & " AND t1.DIV=1+35"
 
+                    If RS1 IsNot Nothing Then RS1.Dispose()
                     RS1 = CType(dbj.ExecuteSql2(SQL1), OdbcDataReader)
 
-                    ' The array holds ten slots, but only 0 to 8 are used. A slot stays Nothing
+                    ' The array holds ten slots, but only 0 to 8 are used. A slot keeps its start value
                     ' when no detail row exists or the column is DBNull. The formatting below
                     ' parses every slot, so each one must hold a number by then.
                     Dim wDATA1(9) As String '収入
@@ -175,6 +176,7 @@ Partial Public Class FPDCLASSjH30
                     SQL1 = SQL1 & " AND t1.HCD=" & RS("tb1_HCD")
                     SQL1 = SQL1 & " AND t1.KBN " & "  = '" & RS("tb1_KBN") & "'"
 
+                    If RS1 IsNot Nothing Then RS1.Dispose()
                     RS1 = CType(dbj.ExecuteSql2(SQL1), OdbcDataReader)
 
                     ' This array holds eight slots, but only 0 to 6 are used. The rule about
@@ -301,6 +303,7 @@ Partial Public Class FPDCLASSjH30
             ' the inner exception.
             Throw New Exception("DJOY070411F08 " & ex.Message, ex)
         Finally
+            If RS1 IsNot Nothing Then RS1.Dispose()
             If RS IsNot Nothing Then RS.Dispose()
         End Try
 

@@ -219,6 +219,7 @@ Partial Public Class FPDCLASSjH30
             ' Prefixes the method name and keeps the original exception as the inner exception.
             Throw New Exception("DJOY070411F09 " & ex.Message, ex)
         Finally
+            If oSr IsNot Nothing Then oSr.Dispose()
             ' This runs even after an exception. When there are no rows, the file created above is
             ' removed.
             If OUTCNT = -1 And File.Exists(gPATH) Then

@@ -79,6 +79,7 @@ Partial Public Class FPDCLASSjH30
                     ' 7 rows. Because the tables are inner-joined, a row comes back only when all
                     ' six DIV rows exist for this NENDO, TCD and HCD.
                     wsql2 &= " AND t1.DIV=" & "01+1 AND t2.DIV=02+1 AND t3.DIV=03+1 AND t4.DIV=04+1 AND t5.DIV=05+1 AND t6.DIV=06+1"
+                    If CDWT IsNot Nothing Then CDWT.Dispose()
                     CDWT = dbj.ExecuteSql2(wsql2)
                     ' Any amount that is NULL stays "0" in c1, and every amount does when the
                     ' join finds no row.
@@ -158,6 +159,7 @@ Partial Public Class FPDCLASSjH30
                     wsql2 &= "SELECT t1.J0151 As t1_J0151"
                     wsql2 &= " FROM JISY08F42 As t1"
                     wsql2 &= " WHERE  t1.NENDO='" & wW年度.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & CDW("tb1_TCD") & " AND t1.HCD=" & CDW("tb1_HCD")
+                    If CDWT IsNot Nothing Then CDWT.Dispose()
                     CDWT = dbj.ExecuteSql2(wsql2)
                     ' Only c7(0) is used. If there is no JISY08F42 row or J0151 is NULL, it stays
                     ' "0" and is still passed to slot 140.
@@ -391,6 +393,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY07041F01 " & ex.Message, ex)
 
         Finally
+            If CDWT IsNot Nothing Then CDWT.Dispose()
 
             If Not (CDW Is Nothing) Then
                 CDW.Dispose()

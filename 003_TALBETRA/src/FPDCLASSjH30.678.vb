@@ -94,6 +94,7 @@ Partial Public Class FPDCLASSjH30
                     ' year in the same table. Its figures fill slots 48 and 86–94, beside the
                     ' DIV 8 figures in 47 and 77–85.
                     strSQL2 += " AND t1.DIV=1+8"
+                    If sqlRd2 IsNot Nothing Then sqlRd2.Dispose()
                     sqlRd2 = dbj.ExecuteSql2(strSQL2)
                     ' W holds the ten J00xx values and S the eight J15xx values. An amount
                     ' that is DBNull or missing stays "0".
@@ -129,6 +130,7 @@ Partial Public Class FPDCLASSjH30
                     strSQL2 += " WHERE " _
                        & " t1.NENDO='" & WK年度.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & sqlRd("tb1_TCD")
                     strSQL2 += " AND t1.HCD=" & sqlRd("tb1_HCD")
+                    If sqlRd2 IsNot Nothing Then sqlRd2.Dispose()
                     sqlRd2 = dbj.ExecuteSql2(strSQL2)
                     Dim S(8) As String
                     For k As Integer = 0 To 7
@@ -229,6 +231,7 @@ Partial Public Class FPDCLASSjH30
             ' always True. Records appended before the failure stay in JISYFDW.
             Throw New Exception("DJOY07041F02 " & ex.Message, ex)
         Finally
+            If sqlRd2 IsNot Nothing Then sqlRd2.Dispose()
             If Not sqlRd Is Nothing Then
                 sqlRd.Dispose()
             End If

@@ -138,6 +138,7 @@ Partial Public Class FPDCLASSjH30
                     strSQL2 += " AND t1.DIV=01+10 AND t2.DIV=02+10 AND t3.DIV=03+10 AND t4.DIV=04+10 AND t5.DIV=05+10 AND t6.DIV=06+10"
 
                     ' A new reader is taken for every outer row.
+                    If OdrData2 IsNot Nothing Then OdrData2.Dispose()
                     OdrData2 = dbj.ExecuteSql2(strSQL2)
 
                     Dim t1_j0001 As String
@@ -791,6 +792,7 @@ Partial Public Class FPDCLASSjH30
             ' before the failure stay in JISYFDW, and OUTCNT is already raised for them.
             Throw New Exception("DJOY07041F03 " & ex.Message, ex)
         Finally
+            If OdrData2 IsNot Nothing Then OdrData2.Dispose()
             ' The check is needed because ExecuteSql2 can throw before the reader is assigned.
             ' The outer reader is disposed on both success and failure.
             If IsNothing(OdrData) = False Then

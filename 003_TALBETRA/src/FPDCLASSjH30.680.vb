@@ -257,6 +257,7 @@ Partial Public Class FPDCLASSjH30
             ' the inner exception.
             Throw New Exception("DJOY07041F04 " & ex.Message, ex)
         Finally
+            If dr2 IsNot Nothing Then dr2.Dispose()
             If dr IsNot Nothing Then
                 dr.Dispose()
             End If

@@ -142,6 +142,7 @@ Partial Public Class FPDCLASSjH30
                     '--------------------------------------------------------------------------------------------------------------
 
 
+                    If objrd2 IsNot Nothing Then objrd2.Dispose()
                     objrd2 = dbj.ExecuteSql2(strSQL2)
 
                     ' J(6 * 9) has slots 0 to 54, and only 0 to 53 are used. Slot k*9+f holds
@@ -595,6 +596,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception(strErrorMes, ex)
 
         Finally
+            If objrd2 IsNot Nothing Then objrd2.Dispose()
             ' The summary reader is released on both the success path and the failure path.
             If Not objrd1 Is Nothing Then
                 objrd1.Dispose()

@@ -114,6 +114,7 @@ Partial Public Class FPDCLASSjH30
                     SQLtxt1 += " FROM JISY08F42 As t1"
                     SQLtxt1 += " WHERE  t1.NENDO='" & WK_NENDO.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & NumericCode7(CStr(OdbcDataReader1("tb1_TCD")), "TCD") & " AND t1.HCD=" & NumericCode7(CStr(OdbcDataReader1("tb1_HCD")), "HCD")
 
+                    If OdbcDataReader2 IsNot Nothing Then OdbcDataReader2.Dispose()
                     OdbcDataReader2 = dbj.ExecuteSql2(SQLtxt1)
 
                     Dim WK_ZJA22(7) As String
@@ -267,6 +268,7 @@ Partial Public Class FPDCLASSjH30
             ' JISYFDW, and the OUTCNT increments, are kept.
             Throw New Exception("DJOY07041F06 " & ex.Message, ex)
         Finally
+            If OdbcDataReader2 IsNot Nothing Then OdbcDataReader2.Dispose()
             ' The outer reader is disposed on both success and failure.
             If Not OdbcDataReader1 Is Nothing Then
                 OdbcDataReader1.Dispose()

@@ -88,6 +88,7 @@ Partial Public Class FPDCLASSjH30
                     ' 36 row (1+35) supplies fields 48 and 85-92.
                     SqlSel += " AND t1.DIV=1+35"
 
+                    If SR IsNot Nothing Then SR.Dispose()
                     SR = dbj.ExecuteSql2(SqlSel)
                     Dim ORYOU(9) As String
                     For k As Integer = 0 To 8
@@ -134,6 +135,7 @@ Partial Public Class FPDCLASSjH30
                                         & " AND t1.TCD=" & DR("tb1_TCD") _
                                         & " AND t1.HCD=" & DR("tb1_HCD")
 
+                    If SR IsNot Nothing Then SR.Dispose()
                     SR = dbj.ExecuteSql2(SqlSel)
                     Dim ISHI(7) As String
                     For k As Integer = 0 To 6
@@ -256,6 +258,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY07041F08 " & ex.Message, ex)
 
         Finally
+            If SR IsNot Nothing Then SR.Dispose()
 
             If DR IsNot Nothing Then
                 DR.Dispose()

@@ -158,6 +158,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY07041F09 " + ex.Message, ex)
 
         Finally
+            If swTXT IsNot Nothing Then swTXT.Dispose()
             ' An OUTCNT of -1 means there are no records. The writer has already created an empty
             ' file, and it is deleted here. This block also runs after an exception.
             If OUTCNT = -1 And IO.File.Exists(gPATH) Then

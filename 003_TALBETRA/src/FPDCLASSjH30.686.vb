@@ -723,6 +723,7 @@ Partial Public Class FPDCLASSjH30
             ' the inner one.
             Throw New Exception("DJOY07043 " & ex.Message, ex)
         Finally
+            If writer IsNot Nothing Then writer.Dispose()
             ' This runs on success and on error. With no rows written the file is deleted, so no
             ' empty file is left. Otherwise the row count is added to JISCNT, which this method
             ' only adds to and never resets.

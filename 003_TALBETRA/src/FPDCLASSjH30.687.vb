@@ -238,6 +238,7 @@ Partial Public Class FPDCLASSjH30
                         If IsDBNull(Da5("t6_J0019")) = False Then t1j(59) = Da5("t6_J0019")
 
                     End If
+                    Da5.Close()
 
                     strSQLnum = ""
                     strSQLnum += "SELECT " & _
@@ -258,6 +259,7 @@ Partial Public Class FPDCLASSjH30
                         If IsDBNull(Da7("t1_J0151")) = False Then t2j(0) = Da7("t1_J0151")
 
                     End If
+                    Da7.Close()
 
                     Dim TjyusinA4 As String = t2j(0)
 

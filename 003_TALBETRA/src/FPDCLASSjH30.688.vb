@@ -84,11 +84,15 @@ Partial Public Class FPDCLASSjH30
                     ' loop.
                     wSQL += " AND t1.DIV=1+8"
 
+                    If readFH2 IsNot Nothing Then readFH2.Dispose()
                     readFH2 = dbj.ExecuteSql2(wSQL)
 
-                    ' Slots 0 to 9 are filled. A slot stays Nothing when the row is missing or the
-                    ' column is null.
+                    ' Slots 0 to 9 are filled. A slot keeps its start value ("0" for the amounts)
+                    ' when the row is missing or the column is null.
                     Dim p(10) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9}
+                        p(k) = "0"
+                    Next
                     ' Only the first matching row is used.
                     If readFH2.HasRows AndAlso readFH2.Read() Then
 
@@ -132,6 +136,7 @@ Partial Public Class FPDCLASSjH30
                     ' Unlike the query above, this one has no DIV filter.
                     wSQL = wSQL & " WHERE  t1.NENDO='" & NendoW.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & readFH("tb1_TCD") & " AND t1.HCD=" & readFH("tb1_HCD")
 
+                    If readFH2 IsNot Nothing Then readFH2.Dispose()
                     readFH2 = dbj.ExecuteSql2(wSQL)
 
                     Dim q(8) As String
@@ -264,7 +269,8 @@ Partial Public Class FPDCLASSjH30
             ' the inner exception.
             Throw New Exception("DJOY07043F02 " & ex.Message, ex)
         Finally
-            ' Only the outer reader is closed here.
+            If readFH2 IsNot Nothing Then readFH2.Dispose()
+            ' The readers are closed here.
             If readFH IsNot Nothing Then
                 readFH.Dispose()
             End If

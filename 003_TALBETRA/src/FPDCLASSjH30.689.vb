@@ -103,6 +103,7 @@ Partial Public Class FPDCLASSjH30
                     csqla = csqla + " AND t1.DIV=01+10 AND t2.DIV=02+10 AND t3.DIV=03+10 AND t4.DIV=04+10 AND t5.DIV=05+10 AND t6.DIV=06+10"
 
                     'DB処理　2020/11/17
+                    If カーソル12 IsNot Nothing Then カーソル12.Dispose()
                     カーソル12 = dbj.ExecuteSql2(csqla)
 
                     ' Jl(60) has 61 slots, 0 to 60, of which only 0 to 59 are filled. Slot =
@@ -543,6 +544,7 @@ Partial Public Class FPDCLASSjH30
             ' Wraps any failure with the method name and keeps the original as InnerException.
             Throw New Exception("DJOY07043F03 " & ex.Message, ex)
         Finally
+            If カーソル12 IsNot Nothing Then カーソル12.Dispose()
             ' The header reader is disposed on success and on failure alike.
             If カーソル13 Is Nothing = False Then
                 カーソル13.Dispose()

@@ -78,6 +78,7 @@ Partial Public Class FPDCLASSjH30
                     SQLD = SQLD & " AND t1.HCD=" & SS("tb1_HCD")
                     SQLD = SQLD & " AND t1.DIV=1+17"
 
+                    If SSD IsNot Nothing Then SSD.Dispose()
                     SSD = dbj.ExecuteSql2(SQLD)
 
                     Dim wJ0001 As String
@@ -135,6 +136,7 @@ Partial Public Class FPDCLASSjH30
                     SQLD = SQLD & " t1.NENDO='" & wNENDO.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & SS("tb1_TCD")
                     SQLD = SQLD & " AND t1.HCD=" & SS("tb1_HCD")
 
+                    If SSD IsNot Nothing Then SSD.Dispose()
                     SSD = dbj.ExecuteSql2(SQLD)
 
                     Dim wJ2501 As String
@@ -271,6 +273,7 @@ Partial Public Class FPDCLASSjH30
             ' Records appended before the failure stay in JISYFDW, and OUTCNT still counts them.
             Throw New Exception("DJOY07043F04 " & ex.Message, ex)
         Finally
+            If SSD IsNot Nothing Then SSD.Dispose()
             If SS IsNot Nothing Then
                 SS.Dispose()
             End If

@@ -100,6 +100,7 @@ Partial Public Class FPDCLASSjH30
                     ' insurer of the DIV 19 row read in the outer loop.
                     strSQL2 += " AND t1.DIV=" & "01+19" & " AND t2.DIV=" & "02+19" & " AND t3.DIV=" & "03+19" & " AND t4.DIV=" & "04+19" & " AND t5.DIV=" & "05+19" & " AND t6.DIV=" & "06+19"
 
+                    If OdrData2 IsNot Nothing Then OdrData2.Dispose()
                     OdrData2 = dbj.ExecuteSql2(strSQL2)
 
                     ' Gives 55 entries, indexes 0 to 54, all Nothing; index 54 is never filled.
@@ -460,6 +461,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY07043F05" & " " & ex.Message, ex)
 
         Finally
+            If OdrData2 IsNot Nothing Then OdrData2.Dispose()
             ' OdrData1 is disposed whether the loop ends normally or throws.
             If Not OdrData1 Is Nothing Then
                 OdrData1.Dispose()

@@ -100,6 +100,7 @@ Partial Public Class FPDCLASSjH30
                     & " t1.NENDO='" & DtDate.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & OdDr("tb1_TCD") & " AND t1.HCD=" & OdDr("tb1_HCD")
                     SqlStr = SqlStr & " AND" _
                     & " t1.DIV=1+26"
+                    If OdDr2 IsNot Nothing Then OdDr2.Dispose()
                     OdDr2 = dbj.ExecuteSql2(SqlStr)
                     ' An element stays Nothing when no row matches or the column is null.
                     ' Decimal.Parse below then throws, so every selected insurer needs a
@@ -122,6 +123,7 @@ Partial Public Class FPDCLASSjH30
                     SqlStr = SqlStr & " FROM JISY08F42C As t1"
                     SqlStr = SqlStr & " WHERE " _
                     & " t1.NENDO='" & DtDate.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & OdDr("tb1_TCD") & " AND t1.HCD=" & OdDr("tb1_HCD")
+                    If OdDr2 IsNot Nothing Then OdDr2.Dispose()
                     OdDr2 = dbj.ExecuteSql2(SqlStr)
                     Dim hifuyo As String() = New String(7) {}
                     If OdDr2.HasRows AndAlso OdDr2.Read() Then
@@ -218,6 +220,7 @@ Partial Public Class FPDCLASSjH30
             ' as the inner exception.
             Throw New Exception("DJOY07043F06 " & ex.Message, ex)
         Finally
+            If OdDr2 IsNot Nothing Then OdDr2.Dispose()
             ' Disposing the outer reader runs on success and on failure.
             If Not OdDr Is Nothing Then
                 OdDr.Dispose()

@@ -78,8 +78,12 @@ Partial Public Class FPDCLASSjH30
                     s2 += " FROM JISY08F41C As t1,JISY08F41C As t2,JISY08F41C As t3,JISY08F41C As t4,JISY08F41C As t5,JISY08F41C As t6"
                     s2 &= " WHERE t1.NENDO = t2.NENDO AND t1.TCD   = t2.TCD AND t1.HCD   = t2.HCD AND t1.NENDO = t3.NENDO AND t1.TCD   = t3.TCD AND t1.HCD   = t3.HCD AND t1.NENDO = t4.NENDO AND t1.TCD   = t4.TCD AND t1.HCD   = t4.HCD AND t1.NENDO = t5.NENDO AND t1.TCD   = t5.TCD AND t1.HCD   = t5.HCD AND t1.NENDO = t6.NENDO AND t1.TCD   = t6.TCD AND t1.HCD   = t6.HCD AND  t1.NENDO='" & nendo.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & dt("tb1_TCD") & " AND t1.HCD=" & dt("tb1_HCD")
                     s2 &= " AND t1.DIV=01+28 AND t2.DIV=02+28 AND t3.DIV=03+28 AND t4.DIV=04+28 AND t5.DIV=05+28 AND t6.DIV=06+28"
+                    If dt2 IsNot Nothing Then dt2.Dispose()
                     dt2 = dbj.ExecuteSql2(s2)
                     Dim 実施回数(54) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        実施回数(k) = "0"
+                    Next
                     If dt2.Read Then
                         If Not IsDBNull(dt2("t1_J0001")) Then 実施回数(0) = dt2("t1_J0001")
                         If Not IsDBNull(dt2("t1_J0011")) Then 実施回数(1) = dt2("t1_J0011")
@@ -272,6 +276,7 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             Throw New Exception("DJOY07043F07 " & ex.Message, ex)
         Finally
+            If dt2 IsNot Nothing Then dt2.Dispose()
             If dt IsNot Nothing Then
                 dt.Dispose()
             End If

@@ -89,6 +89,7 @@ Partial Public Class FPDCLASSjH30
                     ' has DIV 36 instead of 35.
                     hsql += " AND t1.DIV=1+35"
 
+                    If dbReader2 IsNot Nothing Then dbReader2.Dispose()
                     dbReader2 = dbj.ExecuteSql2(hsql)
                     ' Only slots 0 to 8 are used. A missing row or a NULL column leaves its slot
                     ' as Nothing.
@@ -132,6 +133,7 @@ Partial Public Class FPDCLASSjH30
                     hsql += " AND t1.TCD=" & dbReader!tb1_TCD
                     hsql += " AND t1.HCD=" & dbReader!tb1_HCD
 
+                    If dbReader2 IsNot Nothing Then dbReader2.Dispose()
                     dbReader2 = dbj.ExecuteSql2(hsql)
                     ' Only slots 0 to 6 are used, in the same way as AA.
                     Dim BB(7) As String
@@ -247,6 +249,7 @@ Partial Public Class FPDCLASSjH30
             ' OUTCNT.
             Throw New Exception("DJOY07043F08 " & ex.Message, ex)
         Finally
+            If dbReader2 IsNot Nothing Then dbReader2.Dispose()
             If dbReader IsNot Nothing Then
                 dbReader.Dispose()
             End If

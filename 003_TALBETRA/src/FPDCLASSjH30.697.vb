@@ -233,6 +233,7 @@ Partial Public Class FPDCLASSjH30
                                 " AND t4.DIV=04+1" & _
                                 " AND t5.DIV=05+1" & _
                                 " AND t6.DIV=06+1"
+                    If odrB IsNot Nothing Then odrB.Dispose()
                     odrB = dbj.ExecuteSql2(sql1)
 
                     ' Slot index = (alias number - 1) * 10 + position, where position 0 is J0001
@@ -443,6 +444,7 @@ Partial Public Class FPDCLASSjH30
                                 & "t1.TCD=" & odrA("tb1_TCD") _
                                 & " AND " _
                                 & "t1.HCD=" & odrA("tb1_HCD")
+                    If odrB IsNot Nothing Then odrB.Dispose()
                     odrB = dbj.ExecuteSql2(sql1)
 
                     ' Only index 0 of J_DWS is ever filled or read.
@@ -719,6 +721,7 @@ Partial Public Class FPDCLASSjH30
             ' counts them.
             Throw New Exception("DJOY07045F01 " & ex.Message, ex)
         Finally
+            If odrB IsNot Nothing Then odrB.Dispose()
             ' odrA is still Nothing here when ExecuteSql2 itself threw, hence the check before
             ' Dispose.
             If odrA IsNot Nothing Then

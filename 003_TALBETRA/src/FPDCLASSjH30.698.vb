@@ -97,6 +97,7 @@ Partial Public Class FPDCLASSjH30
                     ' summary row, but DIV is 9 (1+8) instead of 8.
                     sqlWork2 = sqlWork2 & " AND t1.DIV=1+8"
 
+                    If cn2 IsNot Nothing Then cn2.Dispose()
                     cn2 = dbj.ExecuteSql2(sqlWork2)        'SQL文の実行
 
                     ' A new array for each summary row stops the previous insurer's values from
@@ -165,6 +166,7 @@ Partial Public Class FPDCLASSjH30
                     sqlWork2 = sqlWork2 & " AND t1.TCD=" & cn("tb1_TCD")
                     sqlWork2 = sqlWork2 & " AND t1.HCD=" & cn("tb1_HCD")
 
+                    If cn2 IsNot Nothing Then cn2.Dispose()
                     cn2 = dbj.ExecuteSql2(sqlWork2)        'SQL文の実行
 
                     ' Reset for each row in the same way as w_ASY01. Only slots 0 to 7 are used.
@@ -305,6 +307,7 @@ Partial Public Class FPDCLASSjH30
             ' InnerException.
             Throw New Exception("DJOY07045F02 " & ex.Message, ex)
         Finally
+            If cn2 IsNot Nothing Then cn2.Dispose()
             If cn IsNot Nothing Then
                 cn.Dispose()
             End If

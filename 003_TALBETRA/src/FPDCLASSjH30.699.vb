@@ -97,6 +97,7 @@ Partial Public Class FPDCLASSjH30
                     ' 16. Because these are inner joins, the query returns no row unless all six
                     ' DIV rows exist for that year and insurer.
                     SQL2 = SQL2 & " AND t1.DIV=" & "01" & "+10 AND t2.DIV=" & "02" & "+10 AND t3.DIV=" & "03" & "+10 AND t4.DIV=" & "04" & "+10 AND t5.DIV=" & "05" & "+10 AND t6.DIV=" & "06" & "+10"
+                    If DR2 IsNot Nothing Then DR2.Dispose()
                     DR2 = dbj.ExecuteSql2(SQL2)
                     ' Slot k*10+j holds category k+1. Here j is 0 for J0001 and 1 to 9 for J0011
                     ' to J0019. For example, t(23) is t3_J0013. Indexes 0 to 59 are used.
@@ -559,6 +560,7 @@ Partial Public Class FPDCLASSjH30
             ' with the method name so the failing step can be traced.
             Throw New Exception("DJOY07045F03 " & ex.Message, ex)
         Finally
+            If DR2 IsNot Nothing Then DR2.Dispose()
             If DR1 IsNot Nothing Then
                 DR1.Dispose()
             End If

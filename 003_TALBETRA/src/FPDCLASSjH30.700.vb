@@ -126,6 +126,7 @@ Partial Public Class FPDCLASSjH30
                     ' 1+17 evaluates to 18, so this reads the DIV 18 row for the same year,
                     ' prefecture and insurer as the DIV 17 main row.
                     SQLtxt2 = SQLtxt2 & " AND t1.DIV=1+17"
+                    If reader2 IsNot Nothing Then reader2.Dispose()
                     reader2 = dbj.ExecuteSql2(SQLtxt2)
                     ' This is reallocated for every main row, so values from the previous insurer
                     ' never carry over. Eleven slots are made, but only 0-9 are filled.
@@ -179,6 +180,7 @@ Partial Public Class FPDCLASSjH30
                              " t1.NENDO='" & WK日付.ToString("yyyy/MM/dd") & "'" & _
                              " AND t1.TCD=" & reader1("tb1_TCD") & _
                              " AND t1.HCD=" & reader1("tb1_HCD")
+                    If reader2 IsNot Nothing Then reader2.Dispose()
                     reader2 = dbj.ExecuteSql2(SQLtxt2)
                     ' This is reallocated for every main row like WK総表1. Slots 0-7 feed fields
                     ' 95-102 in order.
@@ -333,6 +335,7 @@ Partial Public Class FPDCLASSjH30
             ' InnerException.
             Throw New Exception("DJOY07045F04 " & ex.Message, ex)
         Finally
+            If reader2 IsNot Nothing Then reader2.Dispose()
             ' This runs after both success and failure.
             If reader1 IsNot Nothing Then reader1.Dispose()
         End Try

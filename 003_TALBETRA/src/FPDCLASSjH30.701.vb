@@ -88,6 +88,7 @@ Partial Public Class FPDCLASSjH30
                     ' are DIV 20 to 25. All six rows must exist for the same NENDO, TCD and HCD,
                     ' or the join returns no row.
                     SQLSTR2 += " AND t1.DIV=01+19 AND t2.DIV=02+19 AND t3.DIV=03+19 AND t4.DIV=04+19 AND t5.DIV=05+19 AND t6.DIV=06+19"
+                    If readds2 IsNot Nothing Then readds2.Dispose()
                     readds2 = dbj.ExecuteSql2(SQLSTR2)
 
                     ' Holds 55 slots, of which 0 to 53 are filled: 9 fields per category, category
@@ -337,7 +338,8 @@ Partial Public Class FPDCLASSjH30
             ' the inner exception.
             Throw New Exception("DJOY07045F05 " & ex.Message, ex)
         Finally
-            ' Only the outer reader is disposed here.
+            If readds2 IsNot Nothing Then readds2.Dispose()
+            ' The readers are disposed here.
             If readds IsNot Nothing Then
                 readds.Dispose()
             End If

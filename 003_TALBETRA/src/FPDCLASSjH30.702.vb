@@ -76,6 +76,7 @@ Partial Public Class FPDCLASSjH30
                     ' This fetches the DIV=27 row for the same year, prefecture and insurer; its
                     ' values fill columns 48 and 85 to 92.
                     strSQL2 = strSQL2 + " AND t1.DIV=1+26"
+                    If MyReader2 IsNot Nothing Then MyReader2.Dispose()
                     MyReader2 = dbj.ExecuteSql2(strSQL2)
 
 
@@ -100,6 +101,7 @@ Partial Public Class FPDCLASSjH30
                     strSQL2 = strSQL2 + "SELECT t1.J3501 As t1_J3501,t1.J3502 As t1_J3502,t1.J3503 As t1_J3503,t1.J3504 As t1_J3504,t1.J3505 As t1_J3505,t1.J3508 As t1_J3508,t1.J3509 As t1_J3509"
                     strSQL2 = strSQL2 + " FROM JISY08F42A As t1"
                     strSQL2 = strSQL2 + " WHERE  t1.NENDO='" + dt.ToString("yyyy/MM/dd") + "' AND t1.TCD=" & MyReader1("tb1_TCD") & " AND t1.HCD=" & MyReader1("tb1_HCD")
+                    If MyReader2 IsNot Nothing Then MyReader2.Dispose()
                     MyReader2 = dbj.ExecuteSql2(strSQL2)
                     Dim sT2JYOY() As String
                     ReDim sT2JYOY(7)
@@ -194,6 +196,7 @@ Partial Public Class FPDCLASSjH30
             ' inner exception.
             Throw New Exception("DJOY07045F06 " & ex.Message, ex)
         Finally
+            If MyReader2 IsNot Nothing Then MyReader2.Dispose()
             If MyReader1 IsNot Nothing Then MyReader1.Dispose()
         End Try
         DJOY07045F06 = True

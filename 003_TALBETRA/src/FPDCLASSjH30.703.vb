@@ -96,6 +96,7 @@ Partial Public Class FPDCLASSjH30
                     ' the join returns no row.
                     BACK_SQL = BACK_SQL & "t1.DIV=01+28 AND t2.DIV=02+28 AND t3.DIV=03+28 AND t4.DIV=04+28 AND t5.DIV=05+28 AND t6.DIV=06+28"
 
+                    If sr2 IsNot Nothing Then sr2.Dispose()
                     sr2 = dbj.ExecuteSql2(BACK_SQL)
                     ' HANTEI has 55 slots (0 to 54), and only 0 to 53 are filled. Breakdown c (1
                     ' to 6) and field f (1 to 9) sit at (c - 1) * 9 + (f - 1). For example,
@@ -427,6 +428,7 @@ Partial Public Class FPDCLASSjH30
             ' JISYFDW before the failure stay in the table, and so does the increased OUTCNT.
             Throw New Exception("DJOY07045F07 " & ex.Message, ex)
         Finally
+            If sr2 IsNot Nothing Then sr2.Dispose()
 
             ' The outer reader is disposed whether the loop ends normally or by exception.
             If Not sr Is Nothing Then

@@ -112,6 +112,7 @@ Partial Public Class FPDCLASSjH30
                     ' the outer query.
                     strSQL2 = strSQL2 & " AND t1.DIV=1+35"
 
+                    If dataRead2 IsNot Nothing Then dataRead2.Dispose()
                     dataRead2 = dbj.ExecuteSql2(strSQL2)
 
                     Dim vF2(9) As String
@@ -148,6 +149,7 @@ Partial Public Class FPDCLASSjH30
                          & " AND t1.TCD=" & dataRead1("tb1_TCD") _
                          & " AND t1.HCD=" & dataRead1("tb1_HCD")
 
+                    If dataRead2 IsNot Nothing Then dataRead2.Dispose()
                     dataRead2 = dbj.ExecuteSql2(strSQL2)
 
                     Dim vF5 As String
@@ -283,6 +285,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY07045F08 " & ex.Message, ex)
 
         Finally
+            If dataRead2 IsNot Nothing Then dataRead2.Dispose()
             If dataRead1 IsNot Nothing Then
                 dataRead1.Dispose()
             End If

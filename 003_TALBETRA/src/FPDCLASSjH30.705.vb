@@ -191,6 +191,7 @@ Partial Public Class FPDCLASSjH30
             ' Prefixes the method name and keeps the original exception as the inner one.
             Throw New Exception("DJOY07045F09 " & ex.Message, ex)
         Finally
+            If sr IsNot Nothing Then sr.Dispose()
             ' With no records (OUTCNT = -1), the empty file opened above is removed instead of
             ' left behind.
             If OUTCNT = -1 And System.IO.File.Exists(gPATH) = True Then

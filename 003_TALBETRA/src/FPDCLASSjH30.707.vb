@@ -75,6 +75,7 @@ Partial Public Class FPDCLASSjH30
                     ' so an insurer-year missing any one of these DIV rows yields no row here at
                     ' all.
                     wSQL2 = wSQL2 & " AND t1.DIV=01+1 AND t2.DIV=02+1 AND t3.DIV=03+1 AND t4.DIV=04+1 AND t5.DIV=05+1 AND t6.DIV=06+1"
+                    If rs2 IsNot Nothing Then rs2.Dispose()
                     rs2 = dbj.ExecuteSql2(wSQL2)
 
                     ' Slot = 10 × (DIV − 2) + column position, with J0001 at 0 and J0011 to J0019
@@ -162,6 +163,7 @@ Partial Public Class FPDCLASSjH30
                     wSQL2 = wSQL2 & "SELECT t1.J0151 As t1_J0151"
                     wSQL2 = wSQL2 & " FROM JISY08F42B As t1"
                     wSQL2 = wSQL2 & " WHERE  t1.NENDO='" & w年度.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & rs("tb1_TCD") & " AND t1.HCD=" & rs("tb1_HCD")
+                    If rs2 IsNot Nothing Then rs2.Dispose()
                     rs2 = dbj.ExecuteSql2(wSQL2)
 
                     Dim JISY42B As String() = New String(1) {}
@@ -378,7 +380,8 @@ Partial Public Class FPDCLASSjH30
             ' always returns True, never False.
             Throw New Exception("DJOY07046F01 " & ex.Message, ex)
         Finally
-            ' Only the outer reader is released here.
+            If rs2 IsNot Nothing Then rs2.Dispose()
+            ' The readers are released here.
             If rs IsNot Nothing Then
                 rs.Dispose()
             End If

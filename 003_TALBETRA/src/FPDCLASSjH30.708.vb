@@ -73,6 +73,7 @@ Partial Public Class FPDCLASSjH30
                     ' 1+8 selects the DIV 9 companion of the DIV 8 row from the outer loop, for
                     ' the same year, prefecture and insurer; only its first row is read.
                     strSql2 = strSql2 & " AND t1.DIV=1+8"
+                    If dbreader2 IsNot Nothing Then dbreader2.Dispose()
                     dbreader2 = dbj.ExecuteSql2(strSql2)
                     ' Slots 0 to 9 follow the column order and slot 10 is unused. A slot stays
                     ' Nothing when no row comes back or its column is NULL.
@@ -96,6 +97,7 @@ Partial Public Class FPDCLASSjH30
                     strSql2 = strSql2 & " FROM JISY08F42B As t1"
                     ' No DIV filter here; when several rows match, only the first is read.
                     strSql2 = strSql2 & " WHERE  t1.NENDO='" & wyymm.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & dbreader.Item("tb1_TCD") & " AND t1.HCD=" & dbreader.Item("tb1_HCD")
+                    If dbreader2 IsNot Nothing Then dbreader2.Dispose()
                     dbreader2 = dbj.ExecuteSql2(strSql2)
                     ' J1507 is not selected, so slot 6 holds J1508 and slot 7 holds J1509; slot 8
                     ' stays empty.
@@ -246,6 +248,7 @@ Partial Public Class FPDCLASSjH30
             ' disposes the outer reader.
             Throw New Exception("DJOY07046F02 " & ex.Message, ex)
         Finally
+            If dbreader2 IsNot Nothing Then dbreader2.Dispose()
             '後処理
             If dbreader IsNot Nothing Then dbreader.Dispose()
         End Try

@@ -116,6 +116,7 @@ Partial Public Class FPDCLASSjH30
                     ' (01+10 = 11 … 06+10 = 16), while the outer query reads the DIV 10 total row.
                     ' Changing these codes changes which band lands in which output block.
                     loSQL = loSQL & " AND t1.DIV=01+10 AND t2.DIV=02+10 AND t3.DIV=03+10 AND t4.DIV=04+10 AND t5.DIV=05+10 AND t6.DIV=06+10"
+                    If jisydr02 IsNot Nothing Then jisydr02.Dispose()
                     jisydr02 = dbj.ExecuteSql2(loSQL)
                     ' JJ(60) holds 61 slots, and 0 to 59 are filled. Band tK fills slots 10*(K-1)
                     ' to 10*(K-1)+9 in the order J0001, J0011 … J0019; for example, t3_J0015 lands
@@ -323,6 +324,7 @@ Partial Public Class FPDCLASSjH30
             ' includes a partly filled current record already counted in OUTCNT.
             Throw New Exception("DJOY07046F03 " & ex.Message, ex)
         Finally
+            If jisydr02 IsNot Nothing Then jisydr02.Dispose()
             ' Finally runs on both paths, so the outer reader is released even when a record
             ' fails.
             If IsNothing(jisydr01) = False Then jisydr01.Dispose()

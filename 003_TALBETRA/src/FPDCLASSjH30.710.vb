@@ -60,6 +60,7 @@ Partial Public Class FPDCLASSjH30
                     ' This evaluates to DIV 18, the second row for the same year, prefecture and
                     ' insurer. It supplies the municipal figures, BUF01 to BUF10.
                     s = s & " AND t1.DIV=1+17"
+                    If dr1 IsNot Nothing Then dr1.Dispose()
                     dr1 = dbj.ExecuteSql2(s)
                     ' This holds 11 slots, but only 0 to 9 are used. An amount slot keeps "0" when
                     ' its column is null.
@@ -106,6 +107,7 @@ Partial Public Class FPDCLASSjH30
                     s = s & " WHERE " & " t1.NENDO='" & NENDO.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & dr("tb1_TCD") & " AND t1.HCD=" & dr("tb1_HCD")
                     ' JISY08F42B is matched on year, prefecture and insurer only, with no DIV
                     ' condition.
+                    If dr1 IsNot Nothing Then dr1.Dispose()
                     dr1 = dbj.ExecuteSql2(s)
                     ' This holds 9 slots, but only 0 to 7 are used. J2507 is not selected, so slot
                     ' 6 holds J2508.
@@ -291,6 +293,7 @@ Partial Public Class FPDCLASSjH30
             ' the inner one.
             Throw New Exception("DJOY07046F04 " & ex.Message, ex)
         Finally
+            If dr1 IsNot Nothing Then dr1.Dispose()
             If dr IsNot Nothing Then
                 dr.Dispose()
             End If

@@ -76,6 +76,7 @@ Partial Public Class FPDCLASSjH30
                     ' The main query reads DIV 26; this one reads the DIV 27 row, whose items fill
                     ' fields 48 and 85 to 92.
                     strSQLD += " AND t1.DIV=1+26"
+                    If DrD IsNot Nothing Then DrD.Dispose()
                     DrD = dbj.ExecuteSql2(strSQLD)
                     If DrD.HasRows = True AndAlso DrD.Read Then
                         If Not IsDBNull(DrD("t1_J0001")) Then J(0) = DrD("t1_J0001")
@@ -96,6 +97,7 @@ Partial Public Class FPDCLASSjH30
                     strSQLD += "SELECT t1.J3501 As t1_J3501,t1.J3502 As t1_J3502,t1.J3503 As t1_J3503,t1.J3504 As t1_J3504,t1.J3505 As t1_J3505,t1.J3508 As t1_J3508,t1.J3509 As t1_J3509"
                     strSQLD += " FROM JISY08F42B As t1"
                     strSQLD = strSQLD & " WHERE " & " t1.NENDO='" & dtNENDO.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & Dr("tb1_TCD") & " AND t1.HCD=" & Dr("tb1_HCD")
+                    If DrD IsNot Nothing Then DrD.Dispose()
                     DrD = dbj.ExecuteSql2(strSQLD)
                     If DrD.HasRows = True AndAlso DrD.Read Then
                         If Not IsDBNull(DrD("t1_J3501")) Then JD(0) = DrD("t1_J3501")
@@ -185,6 +187,7 @@ Partial Public Class FPDCLASSjH30
             ' Prefixes the method name and keeps the original exception as the inner one.
             Throw New Exception(constNAME & " " & ex.Message, ex)
         Finally
+            If DrD IsNot Nothing Then DrD.Dispose()
             If Not Dr Is Nothing Then
                 Dr.Dispose()
             End If

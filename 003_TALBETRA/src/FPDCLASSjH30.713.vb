@@ -185,6 +185,7 @@ Partial Public Class FPDCLASSjH30
                     viewSql = viewSql & " AND t1.DIV=01+28 AND t2.DIV=02+28 AND t3.DIV=03+28 AND t4.DIV=04+28 AND t5.DIV=05+28 AND t6.DIV=06+28"
 
                     ' One extra query runs for every base row.
+                    If rs0 IsNot Nothing Then rs0.Dispose()
                     rs0 = CType(dbj.ExecuteSql2(viewSql, True), OdbcDataReader)
 
                     ' Slots 0 to 53 are used. Division d's nine columns sit at 9(d−1) to 9(d−1)+8.
@@ -507,6 +508,7 @@ Partial Public Class FPDCLASSjH30
             ' the inner exception.
             Throw New Exception("DJOY07046F07 " & ex.Message, ex)
         Finally
+            If rs0 IsNot Nothing Then rs0.Dispose()
             ' The outer reader is disposed whether the loop completes or throws.
             If Not rs Is Nothing Then
                 rs.Dispose()

@@ -88,10 +88,14 @@ Partial Public Class FPDCLASSjH30
                     wSd = wSd & " AND t1.DIV=1+35"
 
 
+                    If dr02 IsNot Nothing Then dr02.Dispose()
                     dr02 = dbj.ExecuteSql2(wSd)
-                    ' Slots stay Nothing when no division-36 row exists or a column is null. The
+                    ' Slots keep their start value when no division-36 row exists or a column is null. The
                     ' formatting below expects each slot to parse as a number.
                     Dim syu(0 To 9) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8}
+                        syu(k) = "0"
+                    Next
                     If dr02.HasRows = True AndAlso dr02.Read() = True Then
                         If IsDBNull(dr02("t1_J0001")) = False Then syu(0) = dr02("t1_J0001")
                         If IsDBNull(dr02("t1_J0011")) = False Then syu(1) = dr02("t1_J0011")
@@ -111,8 +115,12 @@ Partial Public Class FPDCLASSjH30
                         & " t1.NENDO='" & SCCODE.ToString("yyyy/MM/dd") & "' AND " _
                         & "t1.TCD=" & dr01("tb1_TCD") & " AND " _
                         & "t1.HCD=" & dr01("tb1_HCD")
+                    If dr02 IsNot Nothing Then dr02.Dispose()
                     dr02 = dbj.ExecuteSql2(wSd)
                     Dim hok(0 To 7) As String
+                    For k As Integer = 0 To 6
+                        hok(k) = "0"
+                    Next
                     If dr02.HasRows = True AndAlso dr02.Read() = True Then
                         If IsDBNull(dr02("t1_J4501")) = False Then hok(0) = dr02("t1_J4501")
                         If IsDBNull(dr02("t1_J4502")) = False Then hok(1) = dr02("t1_J4502")
@@ -284,7 +292,8 @@ Partial Public Class FPDCLASSjH30
             ' the inner exception.
             Throw New Exception("DJOY07046F08 " & ex.Message, ex)
         Finally
-            ' Disposes only the main reader.
+            If dr02 IsNot Nothing Then dr02.Dispose()
+            ' Disposes the readers.
             If dr01 IsNot Nothing Then
                 dr01.Dispose()
             End If

@@ -181,6 +181,7 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             Throw New Exception("DJOY07046F09 " & ex.Message, ex)
         Finally
+            If NewFile IsNot Nothing Then NewFile.Dispose()
             ' Runs even after an exception. When there are no rows, the file that was just created
             ' is removed so that no empty file is left behind.
             If OUTCNT = -1 And File.Exists(gPATH) Then

@@ -492,6 +492,7 @@ Partial Public Class FPDCLASSjH30
             ' the inner exception.
             Throw New Exception("DJOY0801 " & ex.Message, ex)
         Finally
+            If objSWrite IsNot Nothing Then objSWrite.Dispose()
 
             ' This runs on success and on failure. A zero count deletes the file; otherwise the
             ' count is added to the running JISCNT total, including rows written before a failure.

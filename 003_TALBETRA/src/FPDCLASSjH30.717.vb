@@ -233,6 +233,7 @@ Partial Public Class FPDCLASSjH30
                                       "t6.DIV=06" & "+" &
                                       "1"
 
+                    If RS2 IsNot Nothing Then RS2.Dispose()
                     RS2 = dbj.ExecuteSql2(MySQL2)
 
                     Dim wJ0001 As String
@@ -504,6 +505,7 @@ Partial Public Class FPDCLASSjH30
                         "t1.TCD=" & RS1.Item("tb1_TCD") & " AND " &
                         "t1.HCD=" & RS1.Item("tb1_HCD")
 
+                    If RS2 IsNot Nothing Then RS2.Dispose()
                     RS2 = dbj.ExecuteSql2(MySQL2)
 
                     Dim wJ0151 As String
@@ -726,6 +728,7 @@ Partial Public Class FPDCLASSjH30
             ' Records written before the failure stay in JISYFDW, and OUTCNT counts them.
             Throw New Exception("DJOY0801F01 " & ex.Message, ex)
         Finally
+            If RS2 IsNot Nothing Then RS2.Dispose()
             ' Finally runs on both the normal and the error path, so RS1 is released even when a
             ' row fails.
             If RS1 IsNot Nothing Then RS1.Dispose()

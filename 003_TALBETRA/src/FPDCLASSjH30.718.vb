@@ -185,6 +185,7 @@ Partial Public Class FPDCLASSjH30
                     strSQL2 = strSQL2 & " WHERE "
                     strSQL2 = strSQL2 & " t1.NENDO='" & wkdNendo.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & objReader("tb1_TCD")
                     strSQL2 = strSQL2 & " AND t1.HCD=" & objReader("tb1_HCD")
+                    If objReader2 IsNot Nothing Then objReader2.Dispose()
                     objReader2 = dbj.ExecuteSql2(strSQL2)
 
                     ' Index 0 is unused. Slots 1..8 hold J1501..J1506, J1508 and J1509; J1507 is
@@ -330,6 +331,7 @@ Partial Public Class FPDCLASSjH30
             ' Prefixes the method name and keeps the original exception as the inner exception.
             Throw New Exception("DJOY0801F02 " & ex.Message, ex)
         Finally
+            If objReader2 IsNot Nothing Then objReader2.Dispose()
             If Not objReader Is Nothing Then
                 objReader.Dispose()
             End If

@@ -120,6 +120,7 @@ Partial Public Class FPDCLASSjH30
                     ' category is absent, nothing comes back and every JD amount slot keeps "0".
                     strSQL_T = strSQL_T & " AND t1.DIV=01+16 AND t2.DIV=02+16 AND t3.DIV=03+16 AND t4.DIV=04+16 AND t5.DIV=05+16 AND t6.DIV=06+16"
 
+                    If adoRsTOKUTEI_J IsNot Nothing Then adoRsTOKUTEI_J.Dispose()
                     adoRsTOKUTEI_J = dbj.ExecuteSql2(strSQL_T)
 
                     Dim JD(60) As String
@@ -398,6 +399,7 @@ Partial Public Class FPDCLASSjH30
             ' original exception stays available as InnerException.
             Throw New Exception("DJOY0801F03 " & ex.Message, ex)
         Finally
+            If adoRsTOKUTEI_J IsNot Nothing Then adoRsTOKUTEI_J.Dispose()
             ' This runs on success and failure alike, so the totals reader is released even when a
             ' row fails to format.
             If adoRsTOKUTEI IsNot Nothing Then

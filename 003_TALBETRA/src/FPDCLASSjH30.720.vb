@@ -92,6 +92,7 @@ Partial Public Class FPDCLASSjH30
                     ' The expression evaluates to DIV 24. The totals come from that row for the
                     ' same year, prefecture and insurer.
                     SQLtxt1 = SQLtxt1 & " AND t1.DIV=1+23"
+                    If tb2 IsNot Nothing Then tb2.Dispose()
                     tb2 = dbj.ExecuteSql2(SQLtxt1)
                     ' Only slots 0 to 9 are filled, one for each selected column, and the rest
                     ' stay Nothing.
@@ -148,6 +149,7 @@ Partial Public Class FPDCLASSjH30
                                 " t1.NENDO='" & XNENDO.ToString("yyyy/MM/dd") & "'" &
                                 " AND t1.TCD=" & tb1("tb1_TCD") &
                                 " AND t1.HCD=" & tb1("tb1_HCD")
+                    If tb2 IsNot Nothing Then tb2.Dispose()
                     tb2 = dbj.ExecuteSql2(SQLtxt1)
                     ' Slot 0 is never filled. J2507 is not selected, so slots 7 and 8 hold J2508
                     ' and J2509.
@@ -268,6 +270,7 @@ Partial Public Class FPDCLASSjH30
             ' InnerException.
             Throw New Exception("DJOY0801F04 " & ex.Message, ex)
         Finally
+            If tb2 IsNot Nothing Then tb2.Dispose()
             ' tb1 is still Nothing if the first query threw before assignment.
             If IsNothing(tb1) = False Then
                 tb1.Dispose()

@@ -112,6 +112,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' A new reader is opened for each outer row and replaces the previous one in
                     ' jODR2.
+                    If jODR2 IsNot Nothing Then jODR2.Dispose()
                     jODR2 = dbj.ExecuteSql2(jSqlWhere)
 
                     ' A new array is made for each outer row, so values from the previous insurer
@@ -465,6 +466,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY0801F05 " & ex.Message, ex)
 
         Finally
+            If jODR2 IsNot Nothing Then jODR2.Dispose()
             ' データセットを解放
             If jODR IsNot Nothing Then jODR.Dispose()
 

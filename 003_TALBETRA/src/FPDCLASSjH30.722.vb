@@ -96,11 +96,15 @@ Partial Public Class FPDCLASSjH30
                     ' This is the companion row (DIV 39) of the DIV 38 row read by the outer
                     ' query, keyed on the same year, prefecture and insurer.
                     SWQ_J09 = SWQ_J09 & " AND t1.DIV=1+38"
+                    If DR_J09 IsNot Nothing Then DR_J09.Dispose()
                     DR_J09 = dbj.ExecuteSql2(SWQ_J09)
 
-                    ' Only indexes 0 to 8 are filled. A missing row or NULL column leaves Nothing,
-                    ' and Decimal.Parse raises on Nothing when the field is formatted.
+                    ' Only indexes 0 to 8 are filled. A missing row or NULL column leaves an
+                    ' amount at "0", which is written as zero.
                     Dim w(9) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8}
+                        w(k) = "0"
+                    Next
 
                     ' Only the first matching row is used.
                     If (DR_J09.HasRows = True) AndAlso DR_J09.Read() Then
@@ -123,6 +127,7 @@ Partial Public Class FPDCLASSjH30
                     SWQ_J09 = SWQ_J09 & " AND t1.TCD=" & DR("tb1_TCD")
                     SWQ_J09 = SWQ_J09 & " AND t1.HCD=" & DR("tb1_HCD")
 
+                    If DR_J09 IsNot Nothing Then DR_J09.Dispose()
                     DR_J09 = dbj.ExecuteSql2(SWQ_J09)
 
                     Dim x(7) As String
@@ -247,7 +252,8 @@ Partial Public Class FPDCLASSjH30
             ' Prefixes the method name and keeps the original exception as the inner exception.
             Throw New Exception("DJOY0801F06 " & ex.Message, ex)
         Finally
-            ' Only the outer reader is disposed here.
+            If DR_J09 IsNot Nothing Then DR_J09.Dispose()
+            ' The readers are disposed here.
             If DR IsNot Nothing Then
                 DR.Dispose()
             End If

@@ -129,6 +129,7 @@ Partial Public Class FPDCLASSjH30
                     ' clauses together.
                     SQLtxt2 = SQLtxt2 & " AND t1.DIV=01+46 AND t2.DIV=02+46 AND t3.DIV=03+46 AND t4.DIV=04+46 AND t5.DIV=05+46 AND t6.DIV=06+46"
 
+                    If KID2 IsNot Nothing Then KID2.Dispose()
                     KID2 = dbj.ExecuteSql2(SQLtxt2)
 
 
@@ -593,6 +594,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY0801F07 " & rdbEX.Message, rdbEX)
 
         Finally
+            If KID2 IsNot Nothing Then KID2.Dispose()
             ' This runs whether the loop finished or threw.
             If KID IsNot Nothing Then
                 KID.Dispose()

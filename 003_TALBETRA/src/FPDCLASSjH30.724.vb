@@ -105,6 +105,7 @@ Partial Public Class FPDCLASSjH30
                     ' fills the 平成16年度改革 slots.
                     strSQL2 = strSQL2 & " AND t1.DIV=1+53"
 
+                    If RS2 IsNot Nothing Then RS2.Dispose()
                     RS2 = dbj.ExecuteSql2(strSQL2)
 
                     ' Slots 0–8 are used. An amount stays "0" when no companion row exists or
@@ -133,6 +134,7 @@ Partial Public Class FPDCLASSjH30
                                 & " AND t1.TCD=" & RS("tb1_TCD") _
                                 & " AND t1.HCD=" & RS("tb1_HCD")
 
+                    If RS2 IsNot Nothing Then RS2.Dispose()
                     RS2 = dbj.ExecuteSql2(strSQL2)
 
                     ' Slots 0–6 are used, with the same "0" rule as sho.
@@ -261,6 +263,7 @@ Partial Public Class FPDCLASSjH30
             ' InnerException.
             Throw New Exception("DJOY0801F08 " & ex.Message, ex)
         Finally
+            If RS2 IsNot Nothing Then RS2.Dispose()
             If RS IsNot Nothing Then RS.Dispose()
 
         End Try

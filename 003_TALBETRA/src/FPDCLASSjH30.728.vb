@@ -157,6 +157,7 @@ Partial Public Class FPDCLASSjH30
                     ' missing, no row comes back and every cs amount entry keeps "0".
                     SQL1 = SQL1 & " AND t1.DIV=01+1 AND t2.DIV=02+1 AND t3.DIV=03+1 AND t4.DIV=04+1 AND t5.DIV=05+1 AND t6.DIV=06+1"
 
+                    If dbREADER1 IsNot Nothing Then dbREADER1.Dispose()
                     dbREADER1 = dbj.ExecuteSql2(SQL1)
 
                     ' cs(k*10 + j) holds table t(k+1): j = 0 is J0001 and j = 1 to 9 are J0011 to
@@ -362,6 +363,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' J0151 comes from a separate table, JISY09F22, matched on the same NENDO, TCD
                     ' and HCD. Only cs1(0) is used.
+                    If dbREADER1 IsNot Nothing Then dbREADER1.Dispose()
                     dbREADER1 = dbj.ExecuteSql2(SQL1)
                     Dim cs1(1) As String
                     cs1(0) = "0"
@@ -694,6 +696,7 @@ Partial Public Class FPDCLASSjH30
             ' InnerException.
             Throw New Exception("DJOY08021F01 " & ex.Message, ex)
         Finally
+            If dbREADER1 IsNot Nothing Then dbREADER1.Dispose()
             If Not (dbReader Is Nothing) Then
                 dbReader.Dispose()
             End If

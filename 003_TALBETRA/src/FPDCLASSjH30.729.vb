@@ -116,6 +116,7 @@ Partial Public Class FPDCLASSjH30
                     ' The companion row has the same year, prefecture and insurer as the main row,
                     ' but DIV 9 instead of 8.
                     SqlStr2 += " AND t1.DIV=1+8"
+                    If RS2 IsNot Nothing Then RS2.Dispose()
                     RS2 = dbj.ExecuteSql2(SqlStr2)
                     ' Declared inside the loop, and index 10 is never filled. An amount entry
                     ' keeps "0" when its row is missing or its column is NULL, and is written as
@@ -151,6 +152,7 @@ Partial Public Class FPDCLASSjH30
 
                     SqlStr2 += " WHERE " &
                         " t1.NENDO='" & t1_NENDO.ToString("yyyy/MM/dd") & "'" & " AND t1.TCD=" & RS("tb1_TCD") & " AND t1.HCD=" & RS("tb1_HCD")
+                    If RS2 IsNot Nothing Then RS2.Dispose()
                     RS2 = dbj.ExecuteSql2(SqlStr2)
                     ' J1507 is not selected, so index 6 holds J1508 and index 7 holds J1509.
                     Dim J09F22_J1501(8) As String
@@ -257,6 +259,7 @@ Partial Public Class FPDCLASSjH30
             ' the message and the original is kept as the inner exception.
             Throw New Exception("DJOY08021F02 " & ex.Message, ex)
         Finally
+            If RS2 IsNot Nothing Then RS2.Dispose()
             If RS IsNot Nothing Then RS.Dispose()
         End Try
 

@@ -106,6 +106,7 @@ Partial Public Class FPDCLASSjH30
                     strSQL2 = strSQL2 & " AND t1.DIV=" & "01+16" & " AND t2.DIV=" & "02+16" &
                         " AND t3.DIV=" & "03+16" & " AND t4.DIV=" & "04+16" & " AND t5.DIV=" & "05+16" & " AND t6.DIV=" & "06+16"
 
+                    If RS2Data IsNot Nothing Then RS2Data.Dispose()
                     RS2Data = dbj.ExecuteSql2(strSQL2)
 
                     ' The slot is 10 × (category − 1) plus the column's position in J0001, J0011 …
@@ -376,6 +377,7 @@ Partial Public Class FPDCLASSjH30
             ' as the inner exception.
             Throw New Exception("DJOY08021F03 " & ex.Message, ex)
         Finally
+            If RS2Data IsNot Nothing Then RS2Data.Dispose()
             ' The outer reader is disposed whether the loop finishes or throws.
             If Not RS1Data Is Nothing Then
                 RS1Data.Dispose()

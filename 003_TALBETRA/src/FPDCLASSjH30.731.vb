@@ -98,6 +98,7 @@ Partial Public Class FPDCLASSjH30
                     ' instead of the DIV 23 selected in the outer query.
                     strSQL2 = strSQL2 & " AND t1.DIV=1+23"
 
+                    If myreadertb2 IsNot Nothing Then myreadertb2.Dispose()
                     myreadertb2 = dbj.ExecuteSql2(strSQL2)
                     ' Eleven slots, of which 0 to 9 are filled. An amount slot keeps "0" when
                     ' its column is NULL or no row is found.
@@ -150,6 +151,7 @@ Partial Public Class FPDCLASSjH30
                                         & " AND " _
                                         & "t1.HCD=" & myreadertb1("tb1_HCD")
 
+                    If myreadertb2 IsNot Nothing Then myreadertb2.Dispose()
                     myreadertb2 = dbj.ExecuteSql2(strSQL2)
                     ' Nine slots, of which 0 to 7 are filled from J2501 to J2506, J2508 and J2509.
                     Dim f2ｼｭｻｲ(8) As String
@@ -279,6 +281,7 @@ Partial Public Class FPDCLASSjH30
             ' the inner exception.
             Throw New Exception("DJOY08021F04 " & ex.Message, ex)
         Finally
+            If myreadertb2 IsNot Nothing Then myreadertb2.Dispose()
             If Not myreadertb1 Is Nothing Then
                 myreadertb1.Dispose()
             End If

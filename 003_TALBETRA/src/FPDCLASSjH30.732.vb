@@ -104,6 +104,7 @@ Partial Public Class FPDCLASSjH30
                     ' if any one of the six is absent the query returns no row and every slot of
                     ' W_J0001 stays Nothing.
                     strSubSQL &= " AND t1.DIV=01+31 AND t2.DIV=02+31 AND t3.DIV=03+31 AND t4.DIV=04+31 AND t5.DIV=05+31 AND t6.DIV=06+31"
+                    If DR2 IsNot Nothing Then DR2.Dispose()
                     DR2 = dbj.ExecuteSql2(strSubSQL)
 
                     ' Slots 0-53 hold six blocks of nine columns in SELECT order, block k (1-6)
@@ -354,6 +355,7 @@ Partial Public Class FPDCLASSjH30
             ' The original exception is kept as InnerException.
             Throw New Exception("DJOY08021F05 " & ex.Message, ex)
         Finally
+            If DR2 IsNot Nothing Then DR2.Dispose()
             If DR1 IsNot Nothing Then
                 DR1.Dispose()
             End If

@@ -92,6 +92,7 @@ Partial Public Class FPDCLASSjH30
                     ' 1+38 = 39: items No.1 to 7 come from the DIV 39 row with the same year,
                     ' prefecture and insurer as the outer DIV 38 row.
                     strSQLSub = strSQLSub & " AND t1.DIV=1+38"
+                    If drDB IsNot Nothing Then drDB.Dispose()
                     drDB = dbj.ExecuteSql2(strSQLSub)
                     Dim DB As String() = New String(9) {}
                     ' When no DIV 39 row exists, every entry stays Nothing, and Decimal.Parse on
@@ -115,6 +116,7 @@ Partial Public Class FPDCLASSjH30
                     strSQLSub = strSQLSub & " WHERE" _
                                             & " " & " t1.NENDO='" & 年度.ToString("yyyy/MM/dd") & "' AND " _
                                             & "t1.TCD=" & myReader("tb1_TCD") & " AND t1.HCD=" & myReader("tb1_HCD")
+                    If drDB IsNot Nothing Then drDB.Dispose()
                     drDB = dbj.ExecuteSql2(strSQLSub)
                     Dim DB3 As String() = New String(7) {}
                     If drDB.HasRows = True AndAlso drDB.Read() Then
@@ -212,6 +214,7 @@ Partial Public Class FPDCLASSjH30
             ' The original exception is kept as the inner exception.
             Throw New Exception("DJOY08021F06 " & ex.Message, ex)
         Finally
+            If drDB IsNot Nothing Then drDB.Dispose()
             If myReader IsNot Nothing Then myReader.Dispose()
         End Try
 

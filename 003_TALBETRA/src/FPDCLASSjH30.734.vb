@@ -226,6 +226,7 @@ Partial Public Class FPDCLASSjH30
             ' exception. Rows added before the failure stay in JISYFDW, and OUTCNT stays advanced.
             Throw New Exception("DJOY08021F08 " + ex.Message, ex)
         Finally
+            If myReader2 IsNot Nothing Then myReader2.Dispose()
             If myReader1 IsNot Nothing Then myReader1.Dispose()
         End Try
 

@@ -228,8 +228,9 @@ Partial Public Class FPDCLASSjH30
             ' Prefixes the method name and keeps the original exception as the inner exception.
             Throw New Exception("DJOY08021F09 " + ex.Message, ex)
         Finally
+            If objWT08 IsNot Nothing Then objWT08.Dispose()
             ' With no records the file was created empty by the writer, so it is removed.
-            ' Otherwise OUTCNT, the last index, is added: five records add 4.
+            ' Otherwise OUTCNT + 1 is added: five records add 5.
             If OUTCNT = -1 And System.IO.File.Exists(gPATH) Then
                 System.IO.File.Delete(gPATH)
             Else

@@ -104,6 +104,7 @@ Partial Public Class FPDCLASSjH30
                     ' shifts every field from 48 to 53 and from 86 to 139.
                     strSQL1 = strSQL1 & " AND t1.DIV=01+1 AND t2.DIV=02+1 AND t3.DIV=03+1 AND t4.DIV=04+1 AND t5.DIV=05+1 AND t6.DIV=06+1"
 
+                    If dbReader1 IsNot Nothing Then dbReader1.Dispose()
                     dbReader1 = dbj.ExecuteSql2(strSQL1)
                     ' Slot number = (DIV - 2) * 10 + column position, where J0001 is position 0
                     ' and J0011 to J0019 are positions 1 to 9. For example, t3_J0014 is DIV 4 and
@@ -306,6 +307,7 @@ Partial Public Class FPDCLASSjH30
                     ' condition is applied to JISY09F22B.
                     strSQL1 = strSQL1 & " WHERE  t1.NENDO='" & s_開始年月日.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & dbReader("tb1_TCD") & " AND t1.HCD=" & dbReader("tb1_HCD")
 
+                    If dbReader1 IsNot Nothing Then dbReader1.Dispose()
                     dbReader1 = dbj.ExecuteSql2(strSQL1)
                     ' Only slot 0 is used. It stays Nothing when JISY09F22B has no row or J0151 is
                     ' null.
@@ -515,6 +517,7 @@ Partial Public Class FPDCLASSjH30
             ' InnerException.
             Throw New Exception("DJOY08021FZ01 " & ex.Message, ex)
         Finally
+            If dbReader1 IsNot Nothing Then dbReader1.Dispose()
             If dbReader IsNot Nothing Then
                 dbReader.Dispose()
             End If

@@ -125,6 +125,7 @@ Partial Public Class FPDCLASSjH30
                     ' This selects the DIV 9 row of the same key, while the outer query reads DIV
                     ' 8.
                     KeyParaSQL11 = KeyParaSQL11 & " AND t1.DIV=1+8"
+                    If dbDataReader IsNot Nothing Then dbDataReader.Dispose()
                     dbDataReader = dbj.ExecuteSql2(KeyParaSQL11)
 
                     ' str and Ary_str start each row as Nothing in every slot. A slot stays
@@ -150,6 +151,7 @@ Partial Public Class FPDCLASSjH30
                     KeyParaSQL11 = KeyParaSQL11 & "SELECT t1.J1501 As t1_J1501,t1.J1502 As t1_J1502,t1.J1503 As t1_J1503,t1.J1504 As t1_J1504,t1.J1505 As t1_J1505,t1.J1506 As t1_J1506,t1.J1508 As t1_J1508,t1.J1509 As t1_J1509"
                     KeyParaSQL11 = KeyParaSQL11 & " FROM JISY09F22B As t1"
                     KeyParaSQL11 = KeyParaSQL11 & " WHERE  t1.NENDO='" & SetDate.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & depreader("tb1_TCD") & " AND t1.HCD=" & depreader("tb1_HCD")
+                    If dbDataReader IsNot Nothing Then dbDataReader.Dispose()
                     dbDataReader = dbj.ExecuteSql2(KeyParaSQL11)
 
                     ReDim Ary_str(8)
@@ -272,8 +274,9 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY08021FZ02 " + ex.Message, ex)
 
         Finally
-            ' Only the outer reader is disposed here. The inner reader is reassigned for each
-            ' query.
+            If dbDataReader IsNot Nothing Then dbDataReader.Dispose()
+            ' The readers are disposed here. The inner reader is disposed and reassigned for
+            ' each query.
             If depreader IsNot Nothing Then
                 depreader.Dispose()
             End If

@@ -200,6 +200,7 @@ Partial Public Class FPDCLASSjH30
                         sqlstr2 = sqlstr2 & " AND t1.DIV=01+16 AND t2.DIV=02+16 AND t3.DIV=03+16 AND t4.DIV=04+16 AND t5.DIV=05+16 AND t6.DIV=06+16"
 
                         'SQL実行
+                        If DR2 IsNot Nothing Then DR2.Dispose()
                         DR2 = dbj.ExecuteSql2(sqlstr2)
 
                         ' The array has 61 slots (0 to 60), but only 0 to 59 are filled. Section
@@ -480,6 +481,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY08021FZ03 " + ex.Message, ex)
 
         Finally
+            If DR2 IsNot Nothing Then DR2.Dispose()
 
             '後処理
             If DR IsNot Nothing Then

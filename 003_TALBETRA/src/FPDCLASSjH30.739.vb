@@ -62,6 +62,7 @@ Partial Public Class FPDCLASSjH30
                     ' The detail row uses DIV 24 and must share NENDO, TCD and HCD with the
                     ' summary row. Only its first row is read.
                     WW_SQLstr = WW_SQLstr & " AND t1.DIV=1+23"
+                    If cmd2 IsNot Nothing Then cmd2.Dispose()
                     cmd2 = dbj.ExecuteSql2(WW_SQLstr)
 
                     ' Declares indices 0..10; only 0..9 are filled.
@@ -106,6 +107,7 @@ Partial Public Class FPDCLASSjH30
                     WW_SQLstr = WW_SQLstr & "SELECT t1.J2501 As t1_J2501,t1.J2502 As t1_J2502,t1.J2503 As t1_J2503,t1.J2504 As t1_J2504,t1.J2505 As t1_J2505,t1.J2506 As t1_J2506,t1.J2508 As t1_J2508,t1.J2509 As t1_J2509"
                     WW_SQLstr = WW_SQLstr & " FROM JISY09F22B As t1"
                     WW_SQLstr = WW_SQLstr & " WHERE " & " t1.NENDO='" & W年度.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & cmd1("tb1_TCD") & " AND t1.HCD=" & cmd1("tb1_HCD")
+                    If cmd2 IsNot Nothing Then cmd2.Dispose()
                     cmd2 = dbj.ExecuteSql2(WW_SQLstr)
 
                     Dim W222(8) As String
@@ -223,6 +225,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY08021FZ04 " & ex.Message, ex)
 
         Finally
+            If cmd2 IsNot Nothing Then cmd2.Dispose()
             ' Runs on success and on error, so the summary reader is released before the exception
             ' leaves.
             If Not cmd1 Is Nothing Then

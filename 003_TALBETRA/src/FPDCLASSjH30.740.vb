@@ -169,6 +169,7 @@ Partial Public Class FPDCLASSjH30
                     ' query.
                     WW_SQL2 = WW_SQL2 & " AND t1.DIV=01+31 AND t2.DIV=02+31 AND t3.DIV=03+31 AND t4.DIV=04+31 AND t5.DIV=05+31 AND t6.DIV=06+31"
 
+                    If Rs2 IsNot Nothing Then Rs2.Dispose()
                     Rs2 = dbj.ExecuteSql2(WW_SQL2)
 
                     ' The bounds are 0 to 54, so there are 55 slots and 0 to 53 are filled. Slot =
@@ -542,7 +543,8 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY08021FZ05 " & ex.Message, ex)
 
         Finally
-            ' Only the outer reader is disposed here.
+            If Rs2 IsNot Nothing Then Rs2.Dispose()
+            ' The readers are disposed here.
             If Rs IsNot Nothing Then
                 Rs.Dispose()
             End If

@@ -115,6 +115,7 @@ Partial Public Class FPDCLASSjH30
                     ' the DIV 38 row that the outer query selects. Both rows share NENDO, TCD
                     ' and HCD.
                     strSQLi &= " AND t1.DIV=1+38"
+                    If reci IsNot Nothing Then reci.Dispose()
                     reci = dbj.ExecuteSql2(strSQLi)
                     ' Slots 0 to 8 are used. An amount slot keeps "0" when no detail row
                     ' exists or its column is NULL.
@@ -167,6 +168,7 @@ Partial Public Class FPDCLASSjH30
                             & " t1.NENDO='" & なし年度.ToString("yyyy/MM/dd") & "'" _
                             & " AND t1.TCD=" & rec("tb1_TCD") _
                             & " AND t1.HCD=" & rec("tb1_HCD")
+                    If reci IsNot Nothing Then reci.Dispose()
                     reci = dbj.ExecuteSql2(strSQLi)
                     ' Slots 0 to 6 are used, with the same "0" rule as the array above.
                     Dim 全品売上額計(7) As String
@@ -334,6 +336,7 @@ Partial Public Class FPDCLASSjH30
             ' as the inner exception.
             Throw New Exception("DJOY08021FZ06 " & ex.Message, ex)
         Finally
+            If reci IsNot Nothing Then reci.Dispose()
             ' This runs after both success and failure.
             If Not rec Is Nothing Then
                 rec.Dispose()

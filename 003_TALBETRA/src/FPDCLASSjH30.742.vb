@@ -143,6 +143,7 @@ Partial Public Class FPDCLASSjH30
                     & " AND t6.DIV=06+46"
 
 
+                    If drjy IsNot Nothing Then drjy.Dispose()
                     drjy = dbj.ExecuteSql2(SQLJY01)
                     ' A holds the six DIV rows side by side, ten values each, at index 10 × (row −
                     ' 1) + position, where positions 0 to 9 are J0001 and J0011 to J0019. For
@@ -598,6 +599,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY08021FZ07 " & ex.Message, ex)
 
         Finally
+            If drjy IsNot Nothing Then drjy.Dispose()
 
             If dr09 IsNot Nothing Then
                 dr09.Dispose()

@@ -447,6 +447,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY08022 " + ex.Message, ex)
 
         Finally
+            If bf IsNot Nothing Then bf.Dispose()
 
             ' The Finally block also runs when an exception is rethrown. If no row was written,
             ' the file is removed, so an empty selection leaves no file. Otherwise the rows

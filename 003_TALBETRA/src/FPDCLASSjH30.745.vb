@@ -205,6 +205,7 @@ Partial Public Class FPDCLASSjH30
                     ' row is DIV 1. The six copies are inner-joined, so a year and insurer missing
                     ' any one of these DIV rows yields no detail row, and every amount slot keeps
                     ' "0".
+                    If dc3 IsNot Nothing Then dc3.Dispose()
                     dc3 = dbj.ExecuteSql2(strWHERE)
 
                     ' Slot layout: index = block × 10 + column position. Blocks 0 to 5 are t1 to
@@ -427,6 +428,7 @@ Partial Public Class FPDCLASSjH30
                     ' DIV filter. When there is no row or J0151 is NULL, 合計 stays Nothing. The
                     ' multiplication that builds field 140 treats Nothing as 0, so that field
                     ' becomes "0000000000000".
+                    If dc3 IsNot Nothing Then dc3.Dispose()
                     dc3 = dbj.ExecuteSql2(strWHERE)
 
                     Dim データII(1) As String
@@ -648,6 +650,7 @@ Partial Public Class FPDCLASSjH30
             ' the method name so the failing export can be identified.
             Throw New Exception("DJOY08022F01 " & ex.Message, ex)
         Finally
+            If dc3 IsNot Nothing Then dc3.Dispose()
             If IsNothing(dc) = False Then
                 dc.Dispose()
             End If

@@ -105,6 +105,7 @@ Partial Public Class FPDCLASSjH30
                     ' HCD are inserted as unquoted numbers.
                     SqlStr2 &= " t1.NENDO='" & Nendo.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & adoR1("tb1_TCD") & " AND t1.HCD=" & adoR1("tb1_HCD") ''2013/05/13
                     SqlStr2 &= " AND t1.DIV=01+10 AND t2.DIV=02+10 AND t3.DIV=03+10 AND t4.DIV=04+10 AND t5.DIV=05+10 AND t6.DIV=06+10"
+                    If adoR2 IsNot Nothing Then adoR2.Dispose()
                     temp = dbj.ExecuteSql2(SqlStr2)
                     adoR2 = CType(temp, System.Data.Odbc.OdbcDataReader)
                     ''2013/05/13（E）
@@ -438,6 +439,7 @@ Partial Public Class FPDCLASSjH30
             ' caller never receives False.
             Throw New Exception(Pre_ & " " & ex.Message, ex)
         Finally
+            If adoR2 IsNot Nothing Then adoR2.Dispose()
             ' adoR1 is disposed on both the normal path and the error path.
             If Not adoR1 Is Nothing Then adoR1.Dispose()
         End Try

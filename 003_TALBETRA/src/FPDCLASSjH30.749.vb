@@ -106,6 +106,7 @@ Partial Public Class FPDCLASSjH30
                                   " AND t5.DIV=05+19" &
                                   " AND t6.DIV=06+19"
 
+                    If rs2 IsNot Nothing Then rs2.Dispose()
                     rs2 = dbj.ExecuteSql2(sql2)
                     ' There are 61 slots and indexes 0 to 59 are used: ten per division, in the
                     ' order t1 to t6. Within a block, offset 0 holds J0001 and offsets 1 to 9 hold
@@ -486,6 +487,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY08022F05 " & ex.Message, ex)
 
         Finally
+            If rs2 IsNot Nothing Then rs2.Dispose()
             If rs IsNot Nothing Then
                 rs.Dispose()
             End If

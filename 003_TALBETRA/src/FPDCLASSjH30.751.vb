@@ -127,6 +127,7 @@ Partial Public Class FPDCLASSjH30
                     ' t1 holds category 1 and t6 holds category 6.
                     strSQLKIHONCK &= " AND t1.DIV=01+28 AND t2.DIV=02+28 AND t3.DIV=03+28 AND t4.DIV=04+28 AND t5.DIV=05+28 AND t6.DIV=06+28"
 
+                    If objKIHONCK IsNot Nothing Then objKIHONCK.Dispose()
                     objKIHONCK = dbj.ExecuteSql2(strSQLKIHONCK)							'ＳＱＬ実行
 
                     ' Only indices 0 to 59 are filled. Table tN goes to (N-1)*10 through
@@ -635,6 +636,7 @@ Partial Public Class FPDCLASSjH30
             ' failure remain in JISYFDW.
             Throw New Exception("DJOY08022F07 " & ex.Message, ex)
         Finally
+            If objKIHONCK IsNot Nothing Then objKIHONCK.Dispose()
             ' The base reader is disposed whether the loop finishes or throws.
             If objAdoKIHON02 IsNot Nothing Then
                 objAdoKIHON02.Dispose()

@@ -311,6 +311,7 @@ If(JISYFDW(3, i) = "08", ckyu3A, ""))))))))   '給付費
         Catch ex As Exception
             Throw New Exception("DJOY08022F09 " & ex.Message, ex)
         Finally
+            If srBody1 IsNot Nothing Then srBody1.Dispose()
             ' OUTCNT = -1 means no rows were collected, so the empty file just created is deleted.
             ' Any other value is added to JISCNT, and this also happens after an exception.
             If OUTCNT = -1 And IO.File.Exists(gPATH) Then

@@ -111,8 +111,9 @@ Partial Public Class FPDCLASSjH30
                     ' 01+1 through 06+1 evaluate to DIV 2 through 7, so aliases t1..t6 hold six
                     ' breakdown rows, while the DIV=1 row from the outer query supplies the
                     ' totals. All six are inner-joined, so an insurer missing any one of DIV 2–7
-                    ' for that year gives no row, and every vr entry stays Nothing.
+                    ' for that year gives no row, and every vr entry keeps its start value.
                     strSQL2 += " AND t1.DIV=01+1 AND t2.DIV=02+1 AND t3.DIV=03+1 AND t4.DIV=04+1 AND t5.DIV=05+1 AND t6.DIV=06+1"
+                    If dsFPDdata2 IsNot Nothing Then dsFPDdata2.Dispose()
                     dsFPDdata2 = dbj.ExecuteSql2(strSQL2)
                     ' Holds 61 slots, of which 0–59 are filled as vr(10*(k-1)+c). Here k is the
                     ' alias number t1..t6 and c is the column's position in J0001, J0011..J0019.
@@ -448,6 +449,7 @@ Partial Public Class FPDCLASSjH30
             ' callers get an exception rather than a False result.
             Throw New Exception("DJOY08031F01 " + ex.Message, ex)
         Finally
+            If dsFPDdata2 IsNot Nothing Then dsFPDdata2.Dispose()
             ' Disposes the outer reader whether the loop finished or threw.
             If dsFPDdata IsNot Nothing Then
                 dsFPDdata.Dispose()

@@ -121,6 +121,7 @@ Partial Public Class FPDCLASSjH30
                     ' through 34, while the row read by RS1 is DIV 28.
                     W_SELSQL2 = W_SELSQL2 & " AND t1.DIV=01+28 AND t2.DIV=02+28 AND t3.DIV=03+28 AND t4.DIV=04+28 AND t5.DIV=05+28 AND t6.DIV=06+28"
 
+                    If RS2 IsNot Nothing Then RS2.Dispose()
                     RS2 = dbj.ExecuteSql2(W_SELSQL2)
 
                     ' Slots 0 to 59 are used, with slot = 10 × (alias number − 1) + column
@@ -504,6 +505,7 @@ Partial Public Class FPDCLASSjH30
             ' counted in OUTCNT.
             Throw New Exception("DJOY08031F07 " & ex.Message, ex)
         Finally
+            If RS2 IsNot Nothing Then RS2.Dispose()
             If RS1 IsNot Nothing Then
                 RS1.Dispose()
             End If

@@ -101,6 +101,7 @@ Partial Public Class FPDCLASSjH30
                     w_strSQL = w_strSQL & " WHERE t1.NENDO = t2.NENDO AND t1.TCD   = t2.TCD AND t1.HCD   = t2.HCD AND t1.NENDO = t3.NENDO AND t1.TCD   = t3.TCD AND t1.HCD   = t3.HCD AND t1.NENDO = t4.NENDO AND t1.TCD   = t4.TCD AND t1.HCD   = t4.HCD AND t1.NENDO = t5.NENDO AND t1.TCD   = t5.TCD AND t1.HCD   = t5.HCD AND t1.NENDO = t6.NENDO AND t1.TCD   = t6.TCD AND t1.HCD   = t6.HCD AND  t1.NENDO='" & tb1NENDO.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & myReader("tb1_TCD") & " AND t1.HCD=" & myReader("tb1_HCD")
                     w_strSQL += " AND t1.DIV=01+1 AND t2.DIV=02+1 AND t3.DIV=03+1 AND t4.DIV=04+1 AND t5.DIV=05+1 AND t6.DIV=06+1"
 
+                    If tReader IsNot Nothing Then tReader.Dispose()
                     tReader = dbj.ExecuteSql2(w_strSQL)
                     ' The layout is 10 slots per group, SEG(10*(g-1)+k) for t1..t6, with k = 0 for
                     ' J0001 and 1 to 9 for J0011..J0019. Slot 60 is never filled. A null column,
@@ -178,6 +179,7 @@ Partial Public Class FPDCLASSjH30
                     w_strSQL += " FROM JISY08F212 As t1"
                     w_strSQL = w_strSQL & " WHERE  t1.NENDO='" & tb1NENDO.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & myReader("tb1_TCD") & " AND t1.HCD=" & myReader("tb1_HCD")
 
+                    If tReader IsNot Nothing Then tReader.Dispose()
                     tReader = dbj.ExecuteSql2(w_strSQL)
 
                     Dim SEG2(1) As String
@@ -418,7 +420,8 @@ Partial Public Class FPDCLASSjH30
             ' InnerException. Records added before the failure stay in JISYFDW and OUTCNT.
             Throw New Exception("DJOY08032F01 " & ex.Message, ex)
         Finally
-            ' Only the outer reader is disposed here.
+            If tReader IsNot Nothing Then tReader.Dispose()
+            ' The readers are disposed here.
             If (myReader IsNot Nothing) Then myReader.Dispose()
         End Try
 

@@ -99,6 +99,7 @@ Partial Public Class FPDCLASSjH30
                     ALLSQL = ALLSQL & " AND t1.DIV=01+19 AND t2.DIV=02+19 AND t3.DIV=03+19 AND t4.DIV=04+19 AND t5.DIV=05+19 AND t6.DIV=06+19"
 
 
+                    If Rs1 IsNot Nothing Then Rs1.Dispose()
                     Rs1 = dbj.ExecuteSql2(ALLSQL)
 
                     ' Slot index is 10 times the breakdown number less one, plus the column's
@@ -353,6 +354,7 @@ Partial Public Class FPDCLASSjH30
             ' the inner exception.
             Throw New Exception("DJOY08032F05 " & ex.Message, ex)
         Finally
+            If Rs1 IsNot Nothing Then Rs1.Dispose()
             ' Rs is disposed here whether the loop ends normally or by exception.
             If Rs IsNot Nothing Then Rs.Dispose()
 

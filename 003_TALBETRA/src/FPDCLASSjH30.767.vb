@@ -75,6 +75,7 @@ Partial Public Class FPDCLASSjH30
                     ' six rows returns no row at all.
                     SqlStr2 = SqlStr2 & " AND t1.DIV=01+28 AND t2.DIV=02+28 AND t3.DIV=03+28 AND t4.DIV=04+28 AND t5.DIV=05+28 AND t6.DIV=06+28"
 
+                    If aa IsNot Nothing Then aa.Dispose()
                     aa = dbj.ExecuteSql2(SqlStr2)
 
                     Dim 年度1 As String
@@ -402,6 +403,7 @@ Partial Public Class FPDCLASSjH30
             ' InnerException.
             Throw New Exception("DJOY08032F07 " & ex.Message, ex)
         Finally
+            If aa IsNot Nothing Then aa.Dispose()
             ' Releases the DIV 28 reader on both success and failure.
             If Not dr Is Nothing Then
                 dr.Dispose()

@@ -287,6 +287,7 @@ Partial Public Class FPDCLASSjH30
             ' Sw1 is closed only on the normal path.
             Throw New Exception("DJOY08032F09 " & ex.Message, ex)
         Finally
+            If Sw1 IsNot Nothing Then Sw1.Dispose()
                 ' This also runs after an exception. With no rows the loops do nothing, and the
                 ' file that was just created is deleted.
                 If OUTCNT = -1 And File.Exists(gPATH) = True Then

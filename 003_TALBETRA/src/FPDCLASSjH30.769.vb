@@ -450,6 +450,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY0804 " & ex.Message, ex)
 
         Finally
+            If angcsv IsNot Nothing Then angcsv.Dispose()
             ' Deletion and the JISCNT update are exclusive. A run that wrote nothing leaves no
             ' file and adds nothing, while any other run adds OUTCNT to the running total, which
             ' this method never resets.

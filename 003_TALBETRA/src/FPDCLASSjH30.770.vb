@@ -201,6 +201,7 @@ Partial Public Class FPDCLASSjH30
                                     & " AND t4.DIV=04+1" _
                                     & " AND t5.DIV=05+1" _
                                     & " AND t6.DIV=06+1"
+                    If tebsuRrs2 IsNot Nothing Then tebsuRrs2.Dispose()
                     tebsuRrs2 = dbj.ExecuteSql2(pJ_FPD)
                     ' JVal holds period p (0 for t1 to 5 for t6) at index p*10 + k. Here k is 0
                     ' for J0001 and 1 to 9 for J0011 to J0019, so t3_J0015 sits at 2*10 + 5 = 25.
@@ -290,6 +291,7 @@ Partial Public Class FPDCLASSjH30
                                     & tebsuRrs1("tb1_TCD") _
                                     & " AND t1.HCD=" _
                                     & tebsuRrs1("tb1_HCD")
+                    If tebsuRrs2 IsNot Nothing Then tebsuRrs2.Dispose()
                     tebsuRrs2 = dbj.ExecuteSql2(pJ_FPD)
                     Dim J0151(1) As String
                     J0151(0) = "0"
@@ -497,6 +499,7 @@ Partial Public Class FPDCLASSjH30
             ' is disposed in Finally either way.
             Throw New Exception("DJOY0804F01 " & ex.Message, ex)
         Finally
+            If tebsuRrs2 IsNot Nothing Then tebsuRrs2.Dispose()
             If tebsuRrs1 IsNot Nothing Then
                 tebsuRrs1.Dispose()
             End If

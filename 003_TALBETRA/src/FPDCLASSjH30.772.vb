@@ -72,6 +72,7 @@ Partial Public Class FPDCLASSjH30
                     ' The SQL evaluates 01+10 to 11, so categories 1 to 6 are the rows with DIV 11
                     ' to 16. The base row read above is DIV 10.
                     SQL2 = SQL2 & " AND t1.DIV=01+10 AND t2.DIV=02+10 AND t3.DIV=03+10 AND t4.DIV=04+10 AND t5.DIV=05+10 AND t6.DIV=06+10"
+                    If RD2 IsNot Nothing Then RD2.Dispose()
                     RD2 = dbj.ExecuteSql2(SQL2)
 
                     ' Slots are filled as ten columns per category. Category k (1 to 6) takes
@@ -338,6 +339,7 @@ Partial Public Class FPDCLASSjH30
             ' original exception is kept as the inner exception.
             Throw New Exception("DJOY0804F03 " & ex.Message, ex)
         Finally
+            If RD2 IsNot Nothing Then RD2.Dispose()
             ' RD is Nothing when ExecuteSql2 throws, so it is checked before disposing.
             If RD IsNot Nothing Then
                 RD.Dispose()

@@ -111,6 +111,7 @@ Partial Public Class FPDCLASSjH30
                     mySqlString2 &= " AND t1.DIV=01+19 AND t2.DIV=02+19 AND t3.DIV=03+19 AND t4.DIV=04+19 AND t5.DIV=05+19 AND t6.DIV=06+19"
 
                     'クエリーの実行
+                    If READ_DR2 IsNot Nothing Then READ_DR2.Dispose()
                     READ_DR2 = dbj.ExecuteSql2(mySqlString2)
 
                     ' A has 61 slots (0 to 60), of which 0 to 59 are used. It is declared inside
@@ -648,6 +649,7 @@ Partial Public Class FPDCLASSjH30
             ' place, and OUTCNT counts them.
             Throw New Exception("DJOY0804F05 " & ex.Message, ex)
         Finally
+            If READ_DR2 IsNot Nothing Then READ_DR2.Dispose()
             ' Runs on success and on failure, so the outer reader is closed even when a row fails
             ' to format.
             If READ_DR IsNot Nothing Then READ_DR.Dispose()

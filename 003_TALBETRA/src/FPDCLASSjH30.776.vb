@@ -175,6 +175,7 @@ Partial Public Class FPDCLASSjH30
                             " AND t5.DIV=05+28" &
                             " AND t6.DIV=06+28"
 
+                    If SR2 IsNot Nothing Then SR2.Dispose()
                     SR2 = dbj.ExecuteSql2(SQL2)
                     ' The 61 slots, 0–60, hold the six sub-division rows as text. The array is
                     ' created anew for each outer row, so no value carries over from the previous
@@ -437,6 +438,7 @@ Partial Public Class FPDCLASSjH30
             ' exception, so callers can tell which generator failed.
             Throw New Exception("DJOY0804F07 " & ex.Message, ex)
         Finally
+            If SR2 IsNot Nothing Then SR2.Dispose()
             ' The outer reader is released on success and on failure alike.
             If Not SR Is Nothing Then SR.Dispose()  '追加 06.6.22
         End Try

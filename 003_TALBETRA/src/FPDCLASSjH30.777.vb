@@ -572,6 +572,7 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             Throw New Exception("DJOY0804F09 " & ex.Message, ex)
         Finally
+            If writer IsNot Nothing Then writer.Dispose()
             ' This is in Finally, so it also runs while an exception is being rethrown. With
             ' OUTCNT at -1 the file just opened is deleted, so no file is left at gPATH even if
             ' one existed before.

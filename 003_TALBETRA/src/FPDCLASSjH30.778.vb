@@ -306,6 +306,7 @@ Partial Public Class FPDCLASSjH30
             ' the inner exception.
             Throw New Exception("DJOY09001 " & ex.Message, ex)
         Finally
+            If objFileStrm IsNot Nothing Then objFileStrm.Dispose()
             ' This runs on success and on failure. When nothing was written, the file created by
             ' the StreamWriter is removed. Otherwise the lines written are added to JISCNT,
             ' including those written before an exception.

@@ -158,6 +158,7 @@ Partial Public Class FPDCLASSjH30
         Catch ex As System.Exception
             Throw New Exception("DJOY09002 " & ex.Message, ex)
         Finally
+            If hfile IsNot Nothing Then hfile.Dispose()
             If OUTCNT = 0 And File.Exists(gPATH) Then
                 File.Delete(gPATH)
             Else

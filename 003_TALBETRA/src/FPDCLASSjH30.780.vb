@@ -226,6 +226,7 @@ Partial Public Class FPDCLASSjH30
             ' the inner exception.
             Throw New Exception("DJOY09003 " & ex.Message, ex)
         Finally
+            If Fs IsNot Nothing Then Fs.Dispose()
             ' OUTCNT = 0 means no record was written, so the empty file is removed. Otherwise this
             ' call's count is added to the running total JISCNT.
             If OUTCNT = 0 And System.IO.File.Exists(gPATH) Then

@@ -246,6 +246,7 @@ Partial Public Class FPDCLASSjH30
             ' The method name is prefixed so the caller can tell which export failed.
             Throw New Exception("DJOY09004 " & ex.Message, ex)
         Finally
+            If outFile IsNot Nothing Then outFile.Dispose()
             ' This runs after a failure too. If nothing was written, the file is deleted. If some
             ' lines were written, the file is kept and they are added to JISCNT.
             If OUTCNT = 0 And System.IO.File.Exists(gPATH) = True Then

@@ -184,6 +184,7 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             Throw New Exception("DJOY09005 " & ex.Message, ex)
         Finally
+            If DJOY09005_sw IsNot Nothing Then DJOY09005_sw.Dispose()
             ' Runs on success and on failure alike. The file is removed only when no line was
             ' written; otherwise this call's lines are added to JISCNT.
             If OUTCNT = 0 And IO.File.Exists(gPATH) Then

@@ -183,6 +183,7 @@ Partial Public Class FPDCLASSjH30
         Catch ex As System.Exception
             Throw New Exception("DJOY09011 " & ex.Message, ex)
         Finally
+            If sw1 IsNot Nothing Then sw1.Dispose()
 
             ' This runs after exceptions too. A file with no records is removed. Otherwise any
             ' records written, including those before a failure, are added to JISCNT.

@@ -259,6 +259,7 @@ Partial Public Class FPDCLASSjH30
             ' InnerException.
             Throw New Exception("DJOY09012 " & ex.Message, ex)
         Finally
+            If sr IsNot Nothing Then sr.Dispose()
             ' A run that wrote nothing, including one that failed before the first row, deletes
             ' the file. Otherwise the rows are added to JISCNT, which accumulates across calls and
             ' is never reset here.

@@ -256,6 +256,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY09021 " & ex.Message, ex)
 
         Finally
+            If SR IsNot Nothing Then SR.Dispose()
 
             ' Finally runs on success and on failure. When no record was written, the file just
             ' created is deleted. Otherwise this call's count is added to the running total, so

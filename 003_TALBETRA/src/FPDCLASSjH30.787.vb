@@ -129,6 +129,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY09022 " & ex.Message, ex)
 
         Finally
+            If fs1 IsNot Nothing Then fs1.Dispose()
 
             If (OUTCNT = 0 And System.IO.File.Exists(gPATH) = True) Then
                 System.IO.File.Delete(gPATH)

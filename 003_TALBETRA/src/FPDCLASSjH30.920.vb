@@ -751,6 +751,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY090122 " & ex.Message, ex)
 
         Finally
+            If writer IsNot Nothing Then writer.Dispose()
 
             ' Only an empty run removes the file. A failure after some rows were written leaves
             ' the file in place, and those rows still count toward JISCNT.

@@ -131,6 +131,7 @@ Partial Public Class FPDCLASSjH30
                     & " AND t11.DIV=11 AND t12.DIV=12 AND t13.DIV=13 AND t14.DIV=14 AND t15.DIV=15"
 
 
+                    If ODR2 IsNot Nothing Then ODR2.Dispose()
                     ODR2 = dbj.ExecuteSql2(SQLSTR2)
 
                     Dim cRU(15) As String
@@ -203,6 +204,7 @@ Partial Public Class FPDCLASSjH30
                     & " AND t1.TCD=" & ODR1("tb1_TCD") _
                     & " AND t1.HCD=" & ODR1("tb1_HCD")
 
+                    If ODR2 IsNot Nothing Then ODR2.Dispose()
                     ODR2 = dbj.ExecuteSql2(SQLSTR2)
 
                     Dim cZI(9) As String
@@ -316,6 +318,7 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             Throw New Exception("DJOY07016F03 " & ex.Message, ex)
         Finally
+            If ODR2 IsNot Nothing Then ODR2.Dispose()
             ODR1?.Dispose()
         End Try
         Return True

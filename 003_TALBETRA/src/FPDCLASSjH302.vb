@@ -91,6 +91,7 @@ Partial Public Class FPDCLASSjH30
                             " t1.TCD=" & cmdj("tb1_TCD") & " AND" &
                             " t1.HCD=" & cmdj("tb1_HCD") & " AND" &
                             " t1.DIV=1+17"
+                        If cmdj2 IsNot Nothing Then cmdj2.Dispose()
                         cmdj2 = dbj.ExecuteSql2(SelectSQLj2)
                         ' Slots 0-9 map to J0001 and J0011-J0019 in that order. Slot 10 is never
                         ' filled.
@@ -128,6 +129,7 @@ Partial Public Class FPDCLASSjH30
                             " t1.NENDO='" & ddd.ToString("yyyy/MM/dd") & "' AND" &
                             " t1.TCD=" & cmdj("tb1_TCD") & " AND" &
                             " t1.HCD=" & cmdj("tb1_HCD")
+                        If cmdj2 IsNot Nothing Then cmdj2.Dispose()
                         cmdj2 = dbj.ExecuteSql2(SelectSQLj2)
                         ' Slots 0-5 hold J2501-J2506, slot 6 holds J2508 and slot 7 holds J2509.
                         ' Slot 8 is never filled.
@@ -239,6 +241,7 @@ Partial Public Class FPDCLASSjH30
             ' inner exception.
             Throw New Exception("DJOY07032F04 " & ex.Message, ex)
         Finally
+            If cmdj2 IsNot Nothing Then cmdj2.Dispose()
             If cmdj IsNot Nothing Then
                 cmdj.Dispose()
             End If

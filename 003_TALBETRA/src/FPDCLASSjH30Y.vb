@@ -77,9 +77,11 @@ Partial Public Class FPDCLASSjH30
                     SQL += " FROM JISY07012 As t1"
                     SQL += " WHERE " & " t1.NENDO='" & DJOY06011105NENDO.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & DJOY06011105dbread("tb1_TCD") & " AND t1.HCD=" & DJOY06011105dbread("tb1_HCD")
                     SQL += " AND t1.DIV=" & gDIV
+                    If DJOY06011105dbread2 IsNot Nothing Then DJOY06011105dbread2.Dispose()
                     DJOY06011105dbread2 = dbj.ExecuteSql2(SQL)
-                    ' tb2(0) stays Nothing when JISY07012 has no matching row or J1491 is NULL.
+                    ' tb2(0) stays "0" when JISY07012 has no matching row or J1491 is NULL.
                     Dim tb2(1) As String
+                    tb2(0) = "0"
 
                     ' Only the first matching JISY07012 row is used.
                     If DJOY06011105dbread2.HasRows AndAlso DJOY06011105dbread2.Read() Then
@@ -148,6 +150,7 @@ Partial Public Class FPDCLASSjH30
             ' Prefixes the method name and keeps the original exception as the inner exception.
             Throw New System.Exception("DJOY06011105 " & ex.Message, ex)
         Finally
+            If DJOY06011105dbread2 IsNot Nothing Then DJOY06011105dbread2.Dispose()
             ''クエリー閉じる
             If DJOY06011105dbread IsNot Nothing Then
                 ' Runs whether the loop finished or threw.

@@ -97,11 +97,15 @@ Partial Public Class FPDCLASSjH30
                             & " t1.NENDO='" & t_ff.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & dbReader("tb1_TCD") _
                             & " AND t1.HCD=" & dbReader("tb1_HCD")
 
+                    If dbReader1 IsNot Nothing Then dbReader1.Dispose()
                     dbReader1 = dbj.ExecuteSql2(SQL1)
 
-                    ' Indexes 0..6 are used. An entry stays Nothing when no detail row exists or
-                    ' its column is DBNull.
+                    ' Indexes 0..6 are used. An entry stays "0" when no detail row exists or its
+                    ' column is DBNull, and is written as zero.
                     Dim s12(7) As String
+                    For k As Integer = 0 To 6
+                        s12(k) = "0"
+                    Next
                     If dbReader1.HasRows = True Then
                         ' Only the first detail row for the year, prefecture and insurer is read.
                         dbReader1.Read()
@@ -221,6 +225,7 @@ Partial Public Class FPDCLASSjH30
             ' inner exception.
             Throw New Exception("DJOY07021F12 " + ex.Message, ex)
         Finally
+            If dbReader1 IsNot Nothing Then dbReader1.Dispose()
             If Not (dbReader Is Nothing) Then dbReader.Dispose()
         End Try
 

@@ -191,9 +191,10 @@ Partial Public Class FPDCLASSjH30
             ' the inner one.
             Throw New Exception("DJOY070112F14 " & ex.Message, ex)
         Finally
+            If SW IsNot Nothing Then SW.Dispose()
             ' Finally runs on success and on failure alike. With OUTCNT = -1 no record was
             ' written, so the empty file just created is deleted. Otherwise JISCNT grows by
-            ' OUTCNT, even when an exception is on its way out.
+            ' OUTCNT + 1, even when an exception is on its way out.
             If OUTCNT = -1 And File.Exists(gPATH) Then
                 File.Delete(gPATH)
             Else

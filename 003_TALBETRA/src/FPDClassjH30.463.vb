@@ -128,6 +128,7 @@ Partial Public Class FPDCLASSjH30
 
                     strSQL2 = strSQL2 & " AND t1.DIV=01+53 AND t2.DIV=02+53 AND t3.DIV=03+53 AND t4.DIV=04+53 AND t5.DIV=05+53 AND t6.DIV=06+53"
 
+                    If objcmd2 IsNot Nothing Then objcmd2.Dispose()
                     objcmd2 = dbj.ExecuteSql2(strSQL2)
 
                     Dim NEN As String = ""
@@ -583,6 +584,7 @@ Partial Public Class FPDCLASSjH30
         Catch e As Exception
             Throw New Exception("DJOY07013F11 " & e.Message, e)
         Finally
+            If objcmd2 IsNot Nothing Then objcmd2.Dispose()
             If objcmdF IsNot Nothing Then objcmdF.Dispose()
         End Try
 

@@ -158,6 +158,7 @@ Partial Public Class FPDCLASSjH30
             ' the InnerException.
             Throw New Exception("DJOY0300 " & ex.Message, ex)
         Finally
+            If SWj IsNot Nothing Then SWj.Dispose()
             ' A run that wrote no records leaves no file behind, because the writer was already
             ' closed and the empty file is deleted here. Otherwise this call's count is added to
             ' JISCNT, which is never reset in this class and so keeps a running total across

@@ -102,6 +102,7 @@ Partial Public Class FPDCLASSjH30
                     strSQL2 += " AND t1.DIV=01+19 AND t2.DIV=02+19 AND t3.DIV=03+19 AND t4.DIV=04+19 AND t5.DIV=05+19 AND t6.DIV=06+19"
 
                     '================DBアクセス================================================================================================================================
+                    If ObjCNtemp IsNot Nothing Then ObjCNtemp.Dispose()
                     ObjCNtemp = dbj.ExecuteSql2(strSQL2)
 
                     Dim 項目B() As String ' 1回目投げ込み
@@ -373,6 +374,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY08031F05 " & ex.Message, ex)
 
         Finally
+            If ObjCNtemp IsNot Nothing Then ObjCNtemp.Dispose()
             If myReader IsNot Nothing Then
                 myReader.Dispose()
             End If

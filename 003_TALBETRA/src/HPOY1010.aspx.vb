@@ -76,10 +76,12 @@ Partial Public Class FPDCLASSjH30
                     ' The year key is written back as yyyy/MM/dd text to match the NENDO value of
                     ' the outer row.
                     strsqlw = strsqlw & " t1.NENDO='" & w月度報告書.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & dr1("tb1_TCD") & " AND t1.HCD=" & dr1("tb1_HCD")
+                    If dr2 IsNot Nothing Then dr2.Dispose()
                     dr2 = dbj.ExecuteSql2(strsqlw)
                     Dim ary(7) As String
+                    ary(6) = "0"
                     ' Only the first matching row is read. When there is none, all seven slots
-                    ' stay Nothing.
+                    ' keep their start value.
                     If dr2.Read Then
                         If IsDBNull(dr2("t1_J4501")) = False Then
                             ary(0) = dr2("t1_J4501")
@@ -152,6 +154,7 @@ Partial Public Class FPDCLASSjH30
             ' the inner exception.
             Throw New Exception("DJOY07016F12 " & ex.Message, ex)
         Finally
+            If dr2 IsNot Nothing Then dr2.Dispose()
             If dr1 IsNot Nothing Then
                 dr1.Dispose()
             End If

@@ -404,6 +404,7 @@ LHA_UN01_EXIT:
                 LHA_UN02 = False
                 Exit Function
             Finally
+                If fsw IsNot Nothing Then fsw.Dispose()
             End Try
         End If
 LHA_UN02_EXIT:
