@@ -131,7 +131,7 @@ Partial Public Class FPDCLASSjH30
                     WW_DIV = ""
                     Dim JIGYO(1) As String
                     JIGYO(0) = "0"
-                    If t1.HasRows = True Then
+                    If t1.HasRows = True AndAlso t1.Read() Then
                         If IsDBNull(t1("t1_J1191")) = False Then
                             JIGYO(0) = t1("t1_J1191")
                         End If

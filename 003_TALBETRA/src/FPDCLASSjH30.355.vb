@@ -121,7 +121,7 @@ Partial Public Class FPDCLASSjH30
                     Dim arg As String() = New String(1) {}
                     arg(0) = "0"
 
-                    If dr12.HasRows Then
+                    If dr12.HasRows AndAlso dr12.Read() Then
                         If Not IsDBNull(dr12("t1_J2491")) Then
                             arg(0) = dr12("t1_J2491")
 

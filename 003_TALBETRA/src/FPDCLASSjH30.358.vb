@@ -113,13 +113,15 @@ Partial Public Class FPDCLASSjH30
                     Sql2 = Sql2 & " AND t1.DIV=" & gDIV
 
                     'データリーダー作成
+                    If dbReader2 IsNot Nothing Then dbReader2.Dispose()
                     dbReader2 = dbj.ExecuteSql2(Sql2)
 
-                    ' Allocated anew for each row, so a missing or NULL J1791 leaves Nothing
+                    ' Allocated anew for each row, so a missing or NULL J1791 leaves "0"
                     ' rather than the previous insurer's value.
                     Dim DBDATA2(1) As String
+                    DBDATA2(0) = "0"
 
-                    If dbReader2.HasRows Then
+                    If dbReader2.HasRows AndAlso dbReader2.Read() Then
                         If Not IsDBNull(dbReader2("t1_J1791")) Then
                             DBDATA2(0) = dbReader2("t1_J1791")
                         End If

@@ -101,9 +101,11 @@ Partial Public Class FPDCLASSjH30
                             & " AND t1.TCD=" & wkDr.Item("tb1_TCD") _
                             & " AND t1.HCD=" & wkDr.Item("tb1_HCD")
                     wkSql1 += " AND t1.DIV=" & gDIV
+                    If subDr IsNot Nothing Then subDr.Dispose()
                     subDr = dbj.ExecuteSql2(wkSql1)
                     Dim wkvalue(1) As String
-                    If (subDr.HasRows = True AndAlso IsDBNull(subDr.Item("t1_J2791")) = False) Then
+                    wkvalue(0) = "0"
+                    If (subDr.HasRows = True AndAlso subDr.Read() AndAlso IsDBNull(subDr.Item("t1_J2791")) = False) Then
                         wkvalue(0) = subDr.Item("t1_J2791")
                     End If
 

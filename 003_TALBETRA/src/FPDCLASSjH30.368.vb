@@ -106,10 +106,12 @@ Partial Public Class FPDCLASSjH30
 							& " AND " _
 							& "t1.HCD=" & Rs.Item("tb1_HCD")
 						SQLtxtB &= " AND t1.DIV=01"
+						If Rs1 IsNot Nothing Then Rs1.Dispose()
 						Rs1 = dbj.ExecuteSql2(SQLtxtB)
 						Dim varMin(1) As String
-						' Part stays Nothing when there is no matching row or the value is null.
-						If Rs1.HasRows AndAlso (Not IsDBNull(Rs1.Item("t1_J2191"))) Then
+						varMin(0) = "0"
+						' Part stays "0" when there is no matching row or the value is null.
+						If Rs1.HasRows AndAlso Rs1.Read() AndAlso (Not IsDBNull(Rs1.Item("t1_J2191"))) Then
 							varMin(0) = Rs1.Item("t1_J2191")
 						End If
 						Dim Part As String = varMin(0)

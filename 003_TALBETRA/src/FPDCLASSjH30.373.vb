@@ -100,7 +100,8 @@ Partial Public Class FPDCLASSjH30
 
                     'JISY07012の取得結果をＪＳＯＮファイル出力用の配列に格納 
                     Dim s保険者別_金額_被保険者数(1) As String
-                    If (RS2.HasRows) Then
+                    s保険者別_金額_被保険者数(0) = "0"
+                    If (RS2.HasRows AndAlso RS2.Read()) Then
                         If Not IsDBNull(RS2("t1_J2791")) Then
                             s保険者別_金額_被保険者数(0) = RS2("t1_J2791")
                         End If

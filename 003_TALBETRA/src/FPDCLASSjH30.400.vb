@@ -234,7 +234,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' When none of the six linked rows comes back, this block is skipped and all
                     ' 60 values stay Nothing for this record.
-                    If drj.HasRows Then
+                    If drj.HasRows AndAlso drj.Read() Then
 
 
                         If Not IsDBNull(drj.Item("t1_J0001")) Then
@@ -448,7 +448,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' When JISY08KF712 has no row for this key, slot 140 is built from a Nothing
                     ' value.
-                    If drj.HasRows Then
+                    If drj.HasRows AndAlso drj.Read() Then
                         ' レコードあり
                         '事業費本体
                         If Not IsDBNull(drj.Item("t1_J0151")) Then

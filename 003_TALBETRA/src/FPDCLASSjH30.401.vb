@@ -200,12 +200,15 @@ Partial Public Class FPDCLASSjH30
                         ' every slot Nothing and no value carries over from the previous row. Only
                         ' slots 0 to 59 are used.
                         Dim myTableRecord(60) As String
+                        For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+                            myTableRecord(k) = "0"
+                        Next
 
                         With mySSDataReader
-                            ' If the join finds no row, or a column is NULL, the slot stays
-                            ' Nothing. Decimal.Parse then throws when that slot is formatted, so a
-                            ' missing division row fails the whole call instead of writing blanks.
-                            If .HasRows Then
+                            ' If the join finds no row, or a column is NULL, the slot keeps its start
+                            ' value: "0" for the amount slots, so a missing division row is written as
+                            ' zero, and Nothing for the others.
+                            If .HasRows AndAlso .Read() Then
                                 ' Slot = (division - 1) x 10 + item, where J0001 is item 0 and
                                 ' J0011 to J0019 are items 1 to 9. For example, t3_J0014 goes to 2
                                 ' x 10 + 4 = 24.

@@ -217,7 +217,10 @@ Partial Public Class FPDCLASSjH30
                     ' VB gives the upper bound, so this holds 16 slots. Only 0 to 14 are filled,
                     ' and i6(n) holds the J0161 of DIV n+1.
                     Dim i6(15) As String
-                    If Jcmd2.HasRows Then
+                    For k As Integer = 0 To 14
+                        i6(k) = "0"
+                    Next
+                    If Jcmd2.HasRows AndAlso Jcmd2.Read() Then
 
                         If IsDBNull(Jcmd2("t1_J0161")) = False Then i6(0) = Jcmd2("t1_J0161")
                         If IsDBNull(Jcmd2("t2_J0161")) = False Then i6(1) = Jcmd2("t2_J0161")
@@ -256,7 +259,7 @@ Partial Public Class FPDCLASSjH30
                     For k As Integer = 0 To 8
                         i7(k) = "0"
                     Next
-                    If Jcmd2.HasRows Then
+                    If Jcmd2.HasRows AndAlso Jcmd2.Read() Then
                         If IsDBNull(Jcmd2("t1_J1311")) = False Then i7(0) = Jcmd2("t1_J1311")
                         If IsDBNull(Jcmd2("t1_J1501")) = False Then i7(1) = Jcmd2("t1_J1501")
                         If IsDBNull(Jcmd2("t1_J1502")) = False Then i7(2) = Jcmd2("t1_J1502")

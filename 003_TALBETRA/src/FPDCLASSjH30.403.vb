@@ -108,12 +108,15 @@ Partial Public Class FPDCLASSjH30
 
                     ' Declared with upper bound 60, giving 61 slots, 0 to 60. Slots 0 to 59 are
                     ' used and slot 60 never is. The array is declared inside the loop, so every
-                    ' outer row starts with all slots Nothing.
+                    ' outer row starts with the amount slots at "0" and the others Nothing.
                     Dim w_Data(60) As String                    'データ部配列初期化
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+                        w_Data(k) = "0"
+                    Next
                     ' Slot index is (copy - 1) * 10 + position, where position is 0 for J0001 and
                     ' 1 to 9 for J0011 to J0019. For example, t3_J0014 lands in slot 2 * 10 + 4 =
-                    ' 24. A NULL column, or a join with no row, leaves its slot as Nothing.
-                    If OdrSql2.HasRows = True Then
+                    ' 24. A NULL column, or a join with no row, leaves its slot at its start value.
+                    If OdrSql2.HasRows = True AndAlso OdrSql2.Read() Then
                         If Not (IsDBNull(OdrSql2.Item("t1_J0001"))) Then w_Data(0) = CStr(OdrSql2.Item("t1_J0001"))
                         If Not (IsDBNull(OdrSql2.Item("t1_J0011"))) Then w_Data(1) = CStr(OdrSql2.Item("t1_J0011"))
                         If Not (IsDBNull(OdrSql2.Item("t1_J0012"))) Then w_Data(2) = CStr(OdrSql2.Item("t1_J0012"))

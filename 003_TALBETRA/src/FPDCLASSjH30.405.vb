@@ -187,9 +187,10 @@ Partial Public Class FPDCLASSjH30
                     ' stays empty.
                     strSQL1 += " AND t1.DIV=01+15 AND t2.DIV=02+15 AND t3.DIV=03+15 AND t4.DIV=04+15 AND t5.DIV=05+15 AND t6.DIV=06+15 AND t7.DIV=07+15 AND t8.DIV=08+15 AND t9.DIV=09+15 AND t10.DIV=10+15 AND t11.DIV=11+15 AND t12.DIV=12+15 AND t13.DIV=13+15 AND t14.DIV=14+15 AND t15.DIV=15+15"
 
+                    If rs1 IsNot Nothing Then rs1.Dispose()
                     rs1 = CType(dbj.ExecuteSql2(strSQL1), OdbcDataReader)
                     '該当データ無し
-                    If rs1.HasRows = True Then
+                    If rs1.HasRows = True AndAlso rs1.Read() Then
                         If Not IsDBNull(rs1("t1_J0161")) Then
                             arrInp_1(0) = CType(rs1("t1_J0161"), String)
                         End If
@@ -251,7 +252,7 @@ Partial Public Class FPDCLASSjH30
                     rs1 = CType(dbj.ExecuteSql2(strSQL1), OdbcDataReader)
 
                     '該当データ無し
-                    If rs1.HasRows = True Then
+                    If rs1.HasRows = True AndAlso rs1.Read() Then
                         If Not IsDBNull(rs1("t1_J2311")) Then
                             arrInp_2(0) = CType(rs1("t1_J2311"), String)
                         End If

@@ -137,9 +137,13 @@ Partial Public Class FPDCLASSjH30
 
                     '項目（各月の項目分）の初期化　'L.133-199
                     Dim strDATA(0 To 54) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        strDATA(k) = "0"
+                    Next
 
-                    ' If the join finds no row, every strDATA entry stays Nothing.
-                    If rs2.HasRows = True Then
+                    ' If the join finds no row, every strDATA entry keeps its start value: "0" for
+                    ' the amounts, Nothing for the others.
+                    If rs2.HasRows = True AndAlso rs2.Read() Then
 
                         ' データを取得
                         If Not IsDBNull(rs2("t1_J0001")) Then strDATA(0) = rs2("t1_J0001")

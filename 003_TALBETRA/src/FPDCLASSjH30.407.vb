@@ -120,7 +120,7 @@ Partial Public Class FPDCLASSjH30
                     For k As Integer = 0 To 6
                         toi(k) = "0"
                     Next
-                    If cn2.HasRows Then
+                    If cn2.HasRows AndAlso cn2.Read() Then
                         If IsDBNull(cn2("t1_J3501")) = False Then
                             toi(0) = cn2("t1_J3501")
                         End If

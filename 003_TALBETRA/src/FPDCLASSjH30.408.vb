@@ -179,11 +179,14 @@ Partial Public Class FPDCLASSjH30
                     ' The slot is (n-1)*9 plus the column's position in that order, counting from
                     ' 0. For example, t3_J0014 lands in 2*9+4 = 22. The indices used below and the
                     ' ones read into w1 to w6 must keep this formula. Slot 54 is never filled, and
-                    ' a NULL column leaves its slot Nothing.
+                    ' a NULL column leaves its slot at its start value ("0" for the amounts).
                     Dim rtKMNO(54) As String     'データ t1～t6 ごとに J0001,J0011,J0012,J0013,J0014,J0015,J0017,J0018,J0019 の順
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        rtKMNO(k) = "0"
+                    Next
 
-                    ' With no row, every slot stays Nothing, and the numeric lines below throw.
-                    If readDr2.HasRows Then
+                    ' With no row, every amount slot stays "0" and is written as zero.
+                    If readDr2.HasRows AndAlso readDr2.Read() Then
                         If Not IsDBNull(readDr2("t1_J0001")) Then : rtKMNO(0) = readDr2("t1_J0001") : End If
                         If Not IsDBNull(readDr2("t1_J0011")) Then : rtKMNO(1) = readDr2("t1_J0011") : End If
                         If Not IsDBNull(readDr2("t1_J0012")) Then : rtKMNO(2) = readDr2("t1_J0012") : End If

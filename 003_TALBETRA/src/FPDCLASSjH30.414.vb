@@ -281,7 +281,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' Slots are assigned only when the query returned rows; otherwise every slot
                     ' keeps Nothing.
-                    If dtrTBL.HasRows Then
+                    If dtrTBL.HasRows AndAlso dtrTBL.Read() Then
                         If Not IsDBNull(dtrTBL("t1_J0001")) Then int金額(00) = dtrTBL.Item("t1_J0001")
                         If Not IsDBNull(dtrTBL("t1_J0011")) Then int金額(01) = dtrTBL.Item("t1_J0011")
                         If Not IsDBNull(dtrTBL("t1_J0012")) Then int金額(02) = dtrTBL.Item("t1_J0012")
@@ -375,7 +375,7 @@ Partial Public Class FPDCLASSjH30
                     Dim int次回記録0() As String
                     ReDim int次回記録0(1)
 
-                    If dtrTBL.HasRows Then
+                    If dtrTBL.HasRows AndAlso dtrTBL.Read() Then
                         If Not IsDBNull(dtrTBL("t1_J0151")) Then int次回記録0(00) = dtrTBL.Item("t1_J0151")
                     End If
 

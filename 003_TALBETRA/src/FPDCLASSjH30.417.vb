@@ -159,7 +159,7 @@ Partial Public Class FPDCLASSjH30
                     Next
                     ' Fpdwork is declared inside the loop, so each base row starts with empty
                     ' slots. Values never carry over from the previous insurer or year.
-                    If cmd2.HasRows Then
+                    If cmd2.HasRows AndAlso cmd2.Read() Then
                         'データ有り
                         If Not IsDBNull(cmd2("t1_J0001")) Then
                             ' A DBNull amount leaves its slot at "0". Slot layout: table tN fills

@@ -124,7 +124,7 @@ Partial Public Class FPDCLASSjH30
                     For k As Integer = 0 To 59
                         If k Mod 10 <> 0 Then T(k) = "0"
                     Next
-                    If dbREADtr2.HasRows Then
+                    If dbREADtr2.HasRows AndAlso dbREADtr2.Read() Then
                         ' A NULL column is skipped, so an amount slot in T keeps "0" and a J0001
                         ' slot stays Nothing. When the join finds no row, every amount slot of T
                         ' keeps "0".

@@ -78,8 +78,11 @@ Partial Public Class FPDCLASSjH30
                     ' Only slots 1 to 8 are used. J2507 is not selected, so slot 7 holds J2508 and
                     ' slot 8 holds J2509.
                     Dim s事業所記号(9) As String
+                    For k As Integer = 1 To 8
+                        s事業所記号(k) = "0"
+                    Next
 
-                    If myReader2.HasRows = True Then
+                    If myReader2.HasRows = True AndAlso myReader2.Read() Then
                         If IsDBNull(myReader2("t1_J2501")) = True Then
                         Else
                             s事業所記号(1) = myReader2("t1_J2501")

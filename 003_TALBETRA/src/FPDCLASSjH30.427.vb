@@ -106,7 +106,7 @@ Partial Public Class FPDCLASSjH30
                     For k0 As Integer = 0 To 59
                         If k0 Mod 10 <> 0 Then w有歯顎有(k0) = "0"
                     Next
-                    If READ2.HasRows Then
+                    If READ2.HasRows AndAlso READ2.Read() Then
                         If Not IsDBNull(READ2("t1_J0001")) Then w有歯顎有(0) = READ2("t1_J0001")
                         If Not IsDBNull(READ2("t1_J0011")) Then w有歯顎有(1) = READ2("t1_J0011")
                         If Not IsDBNull(READ2("t1_J0012")) Then w有歯顎有(2) = READ2("t1_J0012")
@@ -178,7 +178,7 @@ Partial Public Class FPDCLASSjH30
                     ' w違反拒否(0) keeps "0" when JISY08F122 has no row or J0151 is NULL.
                     Dim w違反拒否(1) As String
                     w違反拒否(0) = "0"
-                    If READ2.HasRows Then
+                    If READ2.HasRows AndAlso READ2.Read() Then
                         If Not IsDBNull(READ2("t1_J0151")) Then w違反拒否(0) = READ2("t1_J0151")
                     End If
                     Dim w1 As String : w1 = w違反拒否(0)

@@ -73,9 +73,13 @@ Partial Public Class FPDCLASSjH30
                     SQL2 = SQL2 & " AND t1.NENDO = t6.NENDO AND t1.TCD   = t6.TCD AND t1.HCD   = t6.HCD"
                     SQL2 = SQL2 & " AND  t1.NENDO='" & D_NENDO.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & DR1.Item("tb1_TCD") & " AND t1.HCD=" & DR1.Item("tb1_HCD")
                     SQL2 = SQL2 & " AND t1.DIV=01+38 AND t2.DIV=02+38 AND t3.DIV=03+38 AND t4.DIV=04+38 AND t5.DIV=05+38 AND t6.DIV=06+38"
+                    If DR2 IsNot Nothing Then DR2.Dispose()
                     DR2 = dbj.ExecuteSql2(SQL2)
                     Dim wJISY(54) As String
-                    If DR2.HasRows Then
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        wJISY(k) = "0"
+                    Next
+                    If DR2.HasRows AndAlso DR2.Read() Then
                         If Not IsDBNull(DR2.Item("t1_J0001")) Then
                             wJISY(0) = DR2.Item("t1_J0001")
                         End If

@@ -110,7 +110,10 @@ Partial Public Class FPDCLASSjH30
                     objReader_K2 = dbj.ExecuteSql2(strSQL_K)
 
                     Dim recdata_kenb(60) As String
-                    If objReader_K2.HasRows = True Then
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+                        recdata_kenb(k) = "0"
+                    Next
+                    If objReader_K2.HasRows = True AndAlso objReader_K2.Read() Then
 
 
                         ' Slot index is (DIV - 2) * 10 plus the column position: J0001 goes to +0
@@ -198,7 +201,7 @@ Partial Public Class FPDCLASSjH30
                     objReader_K2 = dbj.ExecuteSql2(strSQL_K)
 
                     Dim recdata_kenC(1) As String
-                    If objReader_K2.HasRows = True Then
+                    If objReader_K2.HasRows = True AndAlso objReader_K2.Read() Then
                         If IsDBNull(objReader_K2.Item("t1_J0151")) = False Then recdata_kenC(0) = objReader_K2.Item("t1_J0151")
                     End If
 

@@ -111,7 +111,10 @@ Partial Public Class FPDCLASSjH30
                     ' Indexes 0 to 14 hold the J0161 values of DIV 01 to 15 in order. Index 15 is
                     ' never set.
                     Dim t0002_J0161(15) As String
-                    If objCmd2.HasRows = True Then
+                    For k As Integer = 0 To 14
+                        t0002_J0161(k) = "0"
+                    Next
+                    If objCmd2.HasRows = True AndAlso objCmd2.Read() Then
 
                         If IsDBNull(objCmd2("t1_J0161")) = False Then t0002_J0161(0) = CType(objCmd2("t1_J0161"), String)
                         If IsDBNull(objCmd2("t2_J0161")) = False Then t0002_J0161(1) = CType(objCmd2("t2_J0161"), String)
@@ -142,7 +145,10 @@ Partial Public Class FPDCLASSjH30
 
                     ' Only indexes 0 to 8 are filled.
                     Dim t0003_KETUGOU_NYUINGAI(9) As String
-                    If objCmd2.HasRows = True Then
+                    For k As Integer = 0 To 8
+                        t0003_KETUGOU_NYUINGAI(k) = "0"
+                    Next
+                    If objCmd2.HasRows = True AndAlso objCmd2.Read() Then
                         If IsDBNull(objCmd2("t1_J1311")) = False Then t0003_KETUGOU_NYUINGAI(0) = CType(objCmd2("t1_J1311"), String)
                         If IsDBNull(objCmd2("t1_J1501")) = False Then t0003_KETUGOU_NYUINGAI(1) = CType(objCmd2("t1_J1501"), String)
                         If IsDBNull(objCmd2("t1_J1502")) = False Then t0003_KETUGOU_NYUINGAI(2) = CType(objCmd2("t1_J1502"), String)

@@ -87,11 +87,15 @@ Partial Public Class FPDCLASSjH30
                     ' for the DIV=31 entry. All six are inner-joined on the same NENDO, TCD and
                     ' HCD, so if any one of them is absent the query yields no row.
                     strSql2 = strSql2 & " AND t1.DIV=01+31 AND t2.DIV=02+31 AND t3.DIV=03+31 AND t4.DIV=04+31 AND t5.DIV=05+31 AND t6.DIV=06+31"
+                    If adoRS2 IsNot Nothing Then adoRS2.Dispose()
                     adoRS2 = dbj.ExecuteSql2(strSql2)
                     Dim bufBigTenHoSei(0 To 54) As String
-                    ' When the join returns no row, every buffer slot stays Nothing and the record
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        bufBigTenHoSei(k) = "0"
+                    Next
+                    ' When the join returns no row, every buffer slot keeps its start value and the record
                     ' is still appended with those values.
-                    If adoRS2.HasRows = True Then
+                    If adoRS2.HasRows = True AndAlso adoRS2.Read() Then
                         ' Each alias block t1..t6 fills nine consecutive slots in the fixed column
                         ' order J0001, J0011, J0012, J0013, J0014, J0015, J0017, J0018, J0019, so
                         ' tN_<col> goes to slot (N-1)*9 + position. For example, t4_J0015 lands in

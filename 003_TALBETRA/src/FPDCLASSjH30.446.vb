@@ -143,7 +143,7 @@ Partial Public Class FPDCLASSjH30
                     ' running 0 to 8 over J0001, J0011 to J0015 and J0017 to J0019. For example,
                     ' t3_J0013 goes to ay(18+3) = ay(21).
                     ReDim ay(54)
-                    If ODR2.HasRows = True Then
+                    If ODR2.HasRows = True AndAlso ODR2.Read() Then
                         If IsDBNull(ODR2.Item("t1_J0001")) = False Then ay(0) = CType(ODR2.Item("t1_J0001"), String)
                         If IsDBNull(ODR2.Item("t1_J0011")) = False Then ay(1) = CType(ODR2.Item("t1_J0011"), String)
                         If IsDBNull(ODR2.Item("t1_J0012")) = False Then ay(2) = CType(ODR2.Item("t1_J0012"), String)

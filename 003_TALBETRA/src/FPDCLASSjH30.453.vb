@@ -122,7 +122,7 @@ Partial Public Class FPDCLASSjH30
                     For k0 As Integer = 0 To 59
                         If k0 Mod 10 <> 0 Then KSAK1(k0) = "0"
                     Next
-                    If rs1.HasRows = True Then
+                    If rs1.HasRows = True AndAlso rs1.Read() Then
                         If IsDBNull(rs1("t1_J0001")) = False Then KSAK1(0) = rs1("t1_J0001")
                         If IsDBNull(rs1("t1_J0011")) = False Then KSAK1(1) = rs1("t1_J0011")
                         If IsDBNull(rs1("t1_J0012")) = False Then KSAK1(2) = rs1("t1_J0012")
@@ -196,7 +196,7 @@ Partial Public Class FPDCLASSjH30
                     rs1 = dbj.ExecuteSql2(strSQL)
                     Dim TYKENJ0151(1) As String
                     TYKENJ0151(0) = "0"
-                    If rs1.HasRows = True Then
+                    If rs1.HasRows = True AndAlso rs1.Read() Then
                         If IsDBNull(rs1("t1_J0151")) = False Then TYKENJ0151(0) = rs1("t1_J0151")
                     End If
 

@@ -126,7 +126,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' When any of the six divisions is missing, the join returns no rows and every
                     ' slot stays Nothing.
-                    If MEJHA_dr2.HasRows Then
+                    If MEJHA_dr2.HasRows AndAlso MEJHA_dr2.Read() Then
                         '---  DB情報を取得 ----
                         If IsDBNull(MEJHA_dr2.Item("t1_J0001")) = False Then wJoutai(0) = MEJHA_dr2.Item("t1_J0001")
                         If IsDBNull(MEJHA_dr2.Item("t1_J0011")) = False Then wJoutai(1) = MEJHA_dr2.Item("t1_J0011")

@@ -141,12 +141,15 @@ Partial Public Class FPDCLASSjH30
                     JISYFDReader2 = dbj.ExecuteSql2(SQLSTRING)
 
                     ' Bounds 0 to 60 give 61 slots, but only 0 to 59 are filled, ten per category.
-                    ' A slot stays Nothing when its column is DBNull or when the joined query
-                    ' returns no row.
+                    ' A slot keeps its start value ("0" for the amounts) when its column is DBNull
+                    ' or when the joined query returns no row.
                     Dim strJISYFD(60) As String
-                    ' When the six-way join finds nothing, every slot keeps Nothing and the
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+                        strJISYFD(k) = "0"
+                    Next
+                    ' When the six-way join finds nothing, every slot keeps its start value and the
                     ' assignments below still run.
-                    If JISYFDReader2.HasRows = True Then
+                    If JISYFDReader2.HasRows = True AndAlso JISYFDReader2.Read() Then
                         '医療費等の状況
                         '前期
                         If Not IsDBNull(JISYFDReader2.Item("t1_J0001")) Then strJISYFD(0) = JISYFDReader2.Item("t1_J0001")

@@ -153,7 +153,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' When the join returned nothing, every slot stays Nothing. A NULL column
                     ' likewise leaves its slot as Nothing rather than zero.
-                    If reader.HasRows = True Then
+                    If reader.HasRows = True AndAlso reader.Read() Then
                         ' Slot index is (category - 1) * 9 + position, with positions in the order
                         ' J0001, J0011, J0012, J0013, J0014, J0015, J0017, J0018, J0019. For
                         ' example, t3_J0013 goes to 2 * 9 + 3 = 21. The tmp_ variables below

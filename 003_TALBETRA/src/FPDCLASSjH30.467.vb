@@ -79,9 +79,13 @@ Partial Public Class FPDCLASSjH30
                               "AND " & " t1.NENDO='" & KOJINx01.ToString("yyyy/MM/dd") & "' AND " & "t1.TCD=" & DJOY07015F01Rd1("tb1_TCD") & _
                                     " AND " & "t1.HCD=" & DJOY07015F01Rd1("tb1_HCD")
                     data += " AND t1.DIV=01+1 AND t2.DIV=02+1 AND t3.DIV=03+1 AND t4.DIV=04+1 AND t5.DIV=05+1 AND t6.DIV=06+1"
+                    If DJOY07015F01Rd2 IsNot Nothing Then DJOY07015F01Rd2.Dispose()
                     DJOY07015F01Rd2 = dbj.ExecuteSql2(data)
                     Dim JISY07_J0(60) As String
-                    If DJOY07015F01Rd2.HasRows = True Then
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+                        JISY07_J0(k) = "0"
+                    Next
+                    If DJOY07015F01Rd2.HasRows = True AndAlso DJOY07015F01Rd2.Read() Then
 
                         If IsDBNull(DJOY07015F01Rd2("t1_J0001")) = False Then
                             JISY07_J0(0) = CType(DJOY07015F01Rd2("t1_J0001"), String)
@@ -272,9 +276,10 @@ Partial Public Class FPDCLASSjH30
                               " t1.NENDO='" & KOJINx01.ToString("yyyy/MM/dd") & "' AND " & "t1.TCD=" & DJOY07015F01Rd1("tb1_TCD") & _
                                     " AND " & "t1.HCD=" & DJOY07015F01Rd1("tb1_HCD")
 
+                    If DJOY07015F01Rd2 IsNot Nothing Then DJOY07015F01Rd2.Dispose()
                     DJOY07015F01Rd2 = dbj.ExecuteSql2(data)
                     Dim JISY08f12_J0(1) As String
-                    If DJOY07015F01Rd2.HasRows = True Then
+                    If DJOY07015F01Rd2.HasRows = True AndAlso DJOY07015F01Rd2.Read() Then
                         If IsDBNull(DJOY07015F01Rd2("t1_J0151")) = False Then
                             JISY08f12_J0(0) = CType(DJOY07015F01Rd2("t1_J0151"), String)
                         End If

@@ -184,7 +184,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' With no joined row, every slot of list stays Nothing. The group fields below
                     ' are then built from those empty slots.
-                    If myReader1.HasRows Then
+                    If myReader1.HasRows AndAlso myReader1.Read() Then
                         ' The IsDBNull checks leave a NULL column as Nothing in its slot rather
                         ' than storing DBNull.
                         If Not IsDBNull(myReader1("t1_J0001")) Then

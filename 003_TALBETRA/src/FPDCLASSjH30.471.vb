@@ -139,9 +139,13 @@ Partial Public Class FPDCLASSjH30
                                     & dr1("tb1_HCD")
                     strSQL3 &= " AND t1.DIV=01+23 AND t2.DIV=02+23 AND t3.DIV=03+23 AND t4.DIV=04+23 AND t5.DIV=05+23 AND t6.DIV=06+23"
 
+                    If dr2 IsNot Nothing Then dr2.Dispose()
                     dr2 = dbj.ExecuteSql2(strSQL3)
                     Dim ws(60) As String
-                    If dr2.HasRows Then
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+                        ws(k) = "0"
+                    Next
+                    If dr2.HasRows AndAlso dr2.Read() Then
                         '1.総合等事業対象者（非該当）
                         '2.総合等事業対象者（相当）
                         '3.総合等事業対象者（基本チェックリスト用紙記入）

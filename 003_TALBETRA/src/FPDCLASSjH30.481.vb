@@ -95,7 +95,7 @@ Partial Public Class FPDCLASSjH30
                     Next
 
 
-                    If rsaM.HasRows = True Then
+                    If rsaM.HasRows = True AndAlso rsaM.Read() Then
                         If IsDBNull(rsaM("t1_J0001")) = False Then R1(0) = rsaM("t1_J0001")
                         If IsDBNull(rsaM("t1_J0011")) = False Then R1(1) = rsaM("t1_J0011")
                         If IsDBNull(rsaM("t1_J0012")) = False Then R1(2) = rsaM("t1_J0012")
@@ -180,7 +180,7 @@ Partial Public Class FPDCLASSjH30
                     Dim R2(1) As String
                     R2(0) = "0"
 
-                    If rsaM.HasRows = True Then
+                    If rsaM.HasRows = True AndAlso rsaM.Read() Then
                         If IsDBNull(rsaM("t1_J0151")) = False Then R2(0) = rsaM("t1_J0151")
                     End If
 

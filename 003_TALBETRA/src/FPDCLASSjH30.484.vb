@@ -201,10 +201,14 @@ Partial Public Class FPDCLASSjH30
                     ' t3_J0014 lands in 20+4=24. Slot 60 is never written. The array is new for
                     ' each main record, so no value carries over from the previous key.
                     Dim wsdata(60) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+                        wsdata(k) = "0"
+                    Next
 
 
-                    ' When the join finds no row, every slot stays Nothing.
-                    If dr2.HasRows Then
+                    ' When the join finds no row, every slot keeps its start value ("0" for the
+                    ' amounts).
+                    If dr2.HasRows AndAlso dr2.Read() Then
                         '一行づつデーターセットに追加
                         If Not IsDBNull(dr2.Item("t1_J0001")) Then wsdata(0) = dr2.Item("t1_J0001")
                         If Not IsDBNull(dr2.Item("t1_J0011")) Then wsdata(1) = dr2.Item("t1_J0011")

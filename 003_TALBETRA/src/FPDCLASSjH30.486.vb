@@ -114,9 +114,12 @@ Partial Public Class FPDCLASSjH30
                     ' order J0001, J0011 to J0015, J0017, J0018, J0019. For example, t3_J0014
                     ' lands at 18+4=22.
                     Dim H03Cell(54) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        H03Cell(k) = "0"
+                    Next
 
-                    ' When the section query has no rows, every slot stays Nothing.
-                    If OdbcDRsub.HasRows = True Then
+                    ' When the section query has no rows, every slot keeps its start value.
+                    If OdbcDRsub.HasRows = True AndAlso OdbcDRsub.Read() Then
                         If Not IsDBNull(OdbcDRsub("t1_J0001")) Then
                             H03Cell(0) = CStr(OdbcDRsub("t1_J0001"))
                         End If

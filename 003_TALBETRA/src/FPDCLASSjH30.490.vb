@@ -173,14 +173,17 @@ Partial Public Class FPDCLASSjH30
                     dbReader0 = dbj.ExecuteSql2(strSQL0)
 
                     ' 55 slots, with indices 0 to 53 holding six categories of nine columns each;
-                    ' slot 54 is never set. When the category query has no rows, every slot stays
-                    ' Nothing.
+                    ' slot 54 is never set. When the category query has no rows, every slot keeps
+                    ' its start value ("0" for the amounts).
                     Dim buf(54) As String
-                    If dbReader0.HasRows Then
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        buf(k) = "0"
+                    Next
+                    If dbReader0.HasRows AndAlso dbReader0.Read() Then
                         ' Column k of category n goes to buf((n - 1) * 9 + k). Here k is 0 for
                         ' J0001, 1 to 5 for J0011 to J0015, and 6 to 8 for J0017 to J0019. For
-                        ' example t3_J0013 lands in buf(21). A NULL column leaves its slot
-                        ' Nothing.
+                        ' example t3_J0013 lands in buf(21). A NULL column leaves its slot at its
+                        ' start value.
                         If Not IsDBNull(dbReader0("t1_J0001")) Then
                             buf(00) = dbReader0("t1_J0001")
                         End If

@@ -164,7 +164,7 @@ Partial Public Class FPDCLASSjH30
                         If k Mod 10 <> 0 Then vardata(k) = "0"
                     Next
                     ' データが存在していれば配列に格納
-                    If OdbcSelect2.HasRows = True Then
+                    If OdbcSelect2.HasRows = True AndAlso OdbcSelect2.Read() Then
 
                         ' 各欄の数値をCHRに格納
                         If Not IsDBNull(OdbcSelect2("t1_J0001")) Then vardata(0) = OdbcSelect2("t1_J0001")
@@ -252,7 +252,7 @@ Partial Public Class FPDCLASSjH30
                     Dim vardata2(1) As String
                     vardata2(0) = "0"
                     ' データが存在していれば配列に格納
-                    If OdbcSelect2.HasRows = True Then
+                    If OdbcSelect2.HasRows = True AndAlso OdbcSelect2.Read() Then
 
                         ' 各欄の数値をCHRに格納
                         If Not IsDBNull(OdbcSelect2("t1_J0151")) Then vardata2(0) = OdbcSelect2("t1_J0151")

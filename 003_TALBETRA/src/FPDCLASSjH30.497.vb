@@ -134,7 +134,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' When no row has all six subtotals, the join returns nothing and every slot
                     ' stays Nothing.
-                    If OdbcReader2.HasRows Then
+                    If OdbcReader2.HasRows AndAlso OdbcReader2.Read() Then
                         ' A NULL column is skipped, so its slot keeps its initial Nothing.
                         If Not IsDBNull(OdbcReader2("t1_J0001")) Then myWareki(0) = OdbcReader2("t1_J0001")
                         If Not IsDBNull(OdbcReader2("t1_J0011")) Then myWareki(1) = OdbcReader2("t1_J0011")

@@ -166,7 +166,7 @@ Partial Public Class FPDCLASSjH30
                     Dim jJ0019_5 As String = Nothing   '加算額等
 
                     ' With no joined row, every value from the six sub-divisions stays Nothing.
-                    If dbReader3.HasRows = True Then
+                    If dbReader3.HasRows = True AndAlso dbReader3.Read() Then
                         ' Each column is copied only when it is not DBNull, so a null column
                         ' leaves its variable as Nothing rather than failing the assignment.
                         If IsDBNull(dbReader3("t1_J0001")) = False Then

@@ -114,10 +114,14 @@ Partial Public Class FPDCLASSjH30
                     ' Indexes 0 to 53 hold the six joined tables, nine columns each, in the order
                     ' J0001, J0011, J0012, J0013, J0014, J0015, J0017, J0018, J0019. The rule is
                     ' index = 9 × (table − 1) + column position; for t3.J0014 that is 9 × 2 + 4 =
-                    ' 22. Index 54 is never filled, and a NULL column leaves its entry Nothing.
+                    ' 22. Index 54 is never filled, and a NULL column leaves its entry at its start
+                    ' value.
                     Dim wStr(54) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        wStr(k) = "0"
+                    Next
 
-                    If drMX1.HasRows = True Then
+                    If drMX1.HasRows = True AndAlso drMX1.Read() Then
 
                         '単項目
                         'J0001 、J0011、J0012、J0013、J0014、J0015、J0017、J0018、J0019

@@ -139,10 +139,14 @@ Partial Public Class FPDCLASSjH30
                     ' with J0001 at offset 0 and J0011 to J0019 at offsets 1 to 9. For example,
                     ' t3.J0014 lands in slot 24. Slot 60 is never written.
                     Dim t_ary(60) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+                        t_ary(k) = "0"
+                    Next
 
-                    ' When there is no row, or a column is NULL, the slot keeps Nothing. The
-                    ' output section below shows what Nothing does to each field.
-                    If dbReadert.HasRows = True Then
+                    ' When there is no row, or a column is NULL, the slot keeps its start value:
+                    ' "0" for the amounts, which are then written as zero, and Nothing for the
+                    ' others.
+                    If dbReadert.HasRows = True AndAlso dbReadert.Read() Then
 
                         If Not IsDBNull(dbReadert("t1_J0001")) Then
                             t_ary(0) = dbReadert("t1_J0001")
@@ -351,7 +355,7 @@ Partial Public Class FPDCLASSjH30
                     ' Only slot 0 is used.
                     Dim salary_ary(1) As String
 
-                    If dbReadert.HasRows = True Then
+                    If dbReadert.HasRows = True AndAlso dbReadert.Read() Then
                         If Not IsDBNull(dbReadert("t1_J0151")) Then
                             salary_ary(0) = dbReadert("t1_J0151")
                         End If

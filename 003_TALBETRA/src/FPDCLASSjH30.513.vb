@@ -122,7 +122,7 @@ Partial Public Class FPDCLASSjH30
                     For k0 As Integer = 0 To 53
                         If k0 Mod 9 <> 0 Then ary(k0) = "0"
                     Next
-                    If rs2.HasRows Then
+                    If rs2.HasRows AndAlso rs2.Read() Then
                         ' Slot index is (sub-record - 1) * 9 + column position. For example,
                         ' t3_J0013 goes to 2*9 + 3 = 21. A NULL amount leaves its slot at "0".
                         If Not IsDBNull(rs2("t1_J0001")) Then ary(0) = rs2("t1_J0001")

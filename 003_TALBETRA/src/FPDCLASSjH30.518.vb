@@ -142,7 +142,7 @@ STEP1_5:
 
                     ' When the joined query returns nothing, every amount slot keeps "0" and is
                     ' written as zero.
-                    If dtJISY08F22F.HasRows = True Then
+                    If dtJISY08F22F.HasRows = True AndAlso dtJISY08F22F.Read() Then
                         If IsDBNull(dtJISY08F22F("t1_J0001")) = False Then
                             j(0) = dtJISY08F22F("t1_J0001")
                         End If
@@ -348,7 +348,7 @@ STEP1_5:
                     '９．再審査等の状況
                     Dim s(1) As String '計算用初期化
                     ' Only s(0) is used. It stays Nothing when no row or a DBNull comes back.
-                    If dtJISY08F22F.HasRows = True Then
+                    If dtJISY08F22F.HasRows = True AndAlso dtJISY08F22F.Read() Then
                         If IsDBNull(dtJISY08F22F("t1_J0151")) = False Then
                             s(0) = dtJISY08F22F("t1_J0151")
                         End If

@@ -139,7 +139,7 @@ Partial Public Class FPDCLASSjH30
                         If k0 Mod 10 <> 0 Then w01(k0) = "0"
                     Next
 
-                    If SS02M.HasRows Then
+                    If SS02M.HasRows AndAlso SS02M.Read() Then
                         If IsDBNull(SS02M("t1_J0001")) = False Then w01(0) = SS02M("t1_J0001")                       '旧　日管協会員医療機関数　医科（病床有）[J0001]
                         If IsDBNull(SS02M("t1_J0011")) = False Then w01(1) = SS02M("t1_J0011")                       '旧　日管協会員医療機関数　医科（病床無）[J0011]
                         If IsDBNull(SS02M("t1_J0012")) = False Then w01(2) = SS02M("t1_J0012")                       '旧　日管協会員医療機関数　歯科（病床有）[J0012]

@@ -85,7 +85,7 @@ Partial Public Class FPDCLASSjH30
                         D(k) = "0"
                     Next
 
-                    If drCount.HasRows = True Then
+                    If drCount.HasRows = True AndAlso drCount.Read() Then
                         If IsDBNull(drCount("t1_J1501")) = False Then D(0) = drCount("t1_J1501")
                         If IsDBNull(drCount("t1_J1502")) = False Then D(1) = drCount("t1_J1502")
                         If IsDBNull(drCount("t1_J1503")) = False Then D(2) = drCount("t1_J1503")

@@ -216,7 +216,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' If the joined query returns nothing, the field writes below still run with
                     ' every MOTO entry Nothing.
-                    If iRecs2.HasRows = True Then
+                    If iRecs2.HasRows = True AndAlso iRecs2.Read() Then
 
                         ' Slot layout: sub-category n (alias t1 to t6) fills MOTO((n-1)*10)
                         ' through MOTO((n-1)*10+9), in the order J0001, then J0011 to J0019. For

@@ -237,7 +237,7 @@ Partial Public Class FPDCLASSjH30
                     Next
                     ' With no matching row, every amount slot keeps "0" for this insurer and year.
                     ' Only the first row of the result is read into the slots.
-                    If Rs.HasRows Then
+                    If Rs.HasRows AndAlso Rs.Read() Then
                         If IsDBNull(Rs("t1_J0001")) = False Then SUM(0) = Rs("t1_J0001")
                         If IsDBNull(Rs("t1_J0011")) = False Then SUM(1) = Rs("t1_J0011")
                         If IsDBNull(Rs("t1_J0012")) = False Then SUM(2) = Rs("t1_J0012")

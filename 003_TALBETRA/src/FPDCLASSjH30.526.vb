@@ -128,7 +128,7 @@ Partial Public Class FPDCLASSjH30
                     ' All elements start as Nothing, and a NULL column leaves its slot as Nothing.
                     ReDim r(7)
 
-                    If reader.HasRows = True Then
+                    If reader.HasRows = True AndAlso reader.Read() Then
 
                         If IsDBNull(reader("t1_J3501")) = False Then
                             r(0) = reader("t1_J3501")

@@ -113,10 +113,9 @@ Partial Public Class FPDCLASSjH30
 
                     ' buf holds the six related rows back to back, nine values per row in the
                     ' SELECT order J0001, J0011..J0015, J0017..J0019. Row k starts at 9*(k-1); for
-                    ' example row 3's J0011 is buf(19). Elements left Nothing make the
-                    ' Decimal.Parse calls below throw, and that ends the whole call through the
-                    ' Catch.
-                    If objReader2.HasRows Then          '-- データ有
+                    ' example row 3's J0011 is buf(19). Amount elements not filled stay "0" and
+                    ' are written as zero.
+                    If objReader2.HasRows AndAlso objReader2.Read() Then          '-- データ有
 
 
                         '-- 1行目データ格納

@@ -99,8 +99,9 @@ Partial Public Class FPDCLASSjH30
                     'CSV出力行数を１行追加
                     'レコードナンバー１～１２レコード(増減内訳)
                     Dim mJ1(7) As String
+                    If dc2 IsNot Nothing Then dc2.Dispose()
                     dc2 = dbj.ExecuteSql2(StrSql2)
-                    If dc2.HasRows = True Then
+                    If dc2.HasRows = True AndAlso dc2.Read() Then
                         If IsDBNull(dc2.Item("t1_J4501")) = False Then : mJ1(0) = dc2.Item("t1_J4501") : End If '介護区分計 後期高齢者 H114602
                         If IsDBNull(dc2.Item("t1_J4502")) = False Then : mJ1(1) = dc2.Item("t1_J4502") : End If '介護区分小計(65歳以上の計) 後期高齢者 H114702
                         If IsDBNull(dc2.Item("t1_J4503")) = False Then : mJ1(2) = dc2.Item("t1_J4503") : End If '介護区分小計 後期高齢者 H114802

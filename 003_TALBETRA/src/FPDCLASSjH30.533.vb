@@ -218,7 +218,7 @@ Partial Public Class FPDCLASSjH30
                     ' six rows.
                     Dim strT(60) As String
 
-                    If dr1.HasRows Then
+                    If dr1.HasRows AndAlso dr1.Read() Then
                         ' Column J0001 maps to offset 0 and J0011 to J0019 map to offsets 1 to 9.
                         ' Detail alias tN adds (N-1)*10, so t3_J0014 lands in strT(24). A NULL
                         ' column leaves its slot at Nothing.
@@ -432,7 +432,7 @@ Partial Public Class FPDCLASSjH30
                     ' This re-sizes strT and clears it, so the extra value can never pick up a
                     ' leftover detail value from strT(0).
                     ReDim strT(1)
-                    If dr1.HasRows Then
+                    If dr1.HasRows AndAlso dr1.Read() Then
                         If Not IsDBNull(dr1.Item("t1_J0151")) Then strT(0) = dr1.Item("t1_J0151")
                     End If
 

@@ -110,9 +110,10 @@ Partial Public Class FPDCLASSjH30
                     wSql2 = wSql2 & " AND t1.DIV=1+26"
 
 
+                    If wRs2 IsNot Nothing Then wRs2.Dispose()
                     wRs2 = dbj.ExecuteSql2(wSql2)
 
-                    If wRs2.HasRows() Then
+                    If wRs2.HasRows() AndAlso wRs2.Read() Then
 
                         If IsDBNull(wRs2("t1_J0001")) = False Then Y1Datas(0) = wRs2("t1_J0001")
                         If IsDBNull(wRs2("t1_J0011")) = False Then Y1Datas(1) = wRs2("t1_J0011")
@@ -142,9 +143,10 @@ Partial Public Class FPDCLASSjH30
                             & " t1.HCD=" & wRs1("tb1_HCD") & " AND" _
                             & " t1.KBN   = '" & wRs1("tb1_KBN") & "'"
 
+                    If wRs2 IsNot Nothing Then wRs2.Dispose()
                     wRs2 = dbj.ExecuteSql2(wSql2)
 
-                    If wRs2.HasRows() Then
+                    If wRs2.HasRows() AndAlso wRs2.Read() Then
 
                         If IsDBNull(wRs2("t1_J3501")) = False Then Y2Datas(0) = wRs2("t1_J3501")
                         If IsDBNull(wRs2("t1_J3502")) = False Then Y2Datas(1) = wRs2("t1_J3502")

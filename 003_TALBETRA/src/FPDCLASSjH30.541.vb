@@ -159,7 +159,7 @@ Partial Public Class FPDCLASSjH30
                     For k0 As Integer = 0 To 59
                         If k0 Mod 10 <> 0 Then JISY(k0) = "0"
                     Next
-                    If rdc1.HasRows Then
+                    If rdc1.HasRows AndAlso rdc1.Read() Then
                         If Not IsDBNull(rdc1("t1_J0001")) Then JISY(0) = rdc1("t1_J0001")
                         If Not IsDBNull(rdc1("t1_J0011")) Then JISY(1) = rdc1("t1_J0011")
                         If Not IsDBNull(rdc1("t1_J0012")) Then JISY(2) = rdc1("t1_J0012")
@@ -243,7 +243,7 @@ Partial Public Class FPDCLASSjH30
 
                     Dim JISY2(1) As String
                     JISY2(0) = "0"
-                    If rdc1.HasRows Then
+                    If rdc1.HasRows AndAlso rdc1.Read() Then
                         If Not IsDBNull(rdc1("t1_J0151")) Then JISY2(0) = rdc1("t1_J0151")
                     End If
 

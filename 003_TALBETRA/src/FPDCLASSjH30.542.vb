@@ -99,7 +99,7 @@ Partial Public Class FPDCLASSjH30
                         If k Mod 10 <> 0 Then strArray1(k) = "0"
                     Next
 
-                    If objCMD2.HasRows = True Then
+                    If objCMD2.HasRows = True AndAlso objCMD2.Read() Then
                         If Not IsDBNull(objCMD2("t1_J0001")) Then
                             strArray1(0) = objCMD2("t1_J0001")
                         End If
@@ -146,7 +146,7 @@ Partial Public Class FPDCLASSjH30
                         strArray2(k) = "0"
                     Next
 
-                    If objCMD2.HasRows = True Then
+                    If objCMD2.HasRows = True AndAlso objCMD2.Read() Then
                         If Not IsDBNull(objCMD2("t1_J1501")) Then
                             strArray2(0) = objCMD2("t1_J1501")
                         End If

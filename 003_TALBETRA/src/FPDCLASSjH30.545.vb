@@ -140,10 +140,14 @@ Partial Public Class FPDCLASSjH30
 
                     SQL2 += " AND t1.DIV=01+19 AND t2.DIV=02+19 AND t3.DIV=03+19 AND t4.DIV=04+19 AND t5.DIV=05+19 AND t6.DIV=06+19"
 
+                    If MyReader2 IsNot Nothing Then MyReader2.Dispose()
                     MyReader2 = dbj.ExecuteSql2(SQL2)
                     Dim wariate(54) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        wariate(k) = "0"
+                    Next
 
-                    If MyReader2.HasRows Then
+                    If MyReader2.HasRows AndAlso MyReader2.Read() Then
                         If IsDBNull(MyReader2("t1_J0001")) = False Then wariate(0) = MyReader2("t1_J0001")
                         If IsDBNull(MyReader2("t1_J0011")) = False Then wariate(1) = MyReader2("t1_J0011")
                         If IsDBNull(MyReader2("t1_J0012")) = False Then wariate(2) = MyReader2("t1_J0012")

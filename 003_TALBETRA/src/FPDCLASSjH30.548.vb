@@ -70,7 +70,7 @@ Partial Public Class FPDCLASSjH30
                     For k As Integer = 0 To 8
                         If k Mod 10 <> 0 Then w_t1(k) = "0"
                     Next
-                    If mySqlDR2.HasRows Then
+                    If mySqlDR2.HasRows AndAlso mySqlDR2.Read() Then
                         If Not IsDBNull(mySqlDR2("t1_J0001")) Then w_t1(0) = mySqlDR2("t1_J0001")
                         If Not IsDBNull(mySqlDR2("t1_J0011")) Then w_t1(1) = mySqlDR2("t1_J0011")
                         If Not IsDBNull(mySqlDR2("t1_J0012")) Then w_t1(2) = mySqlDR2("t1_J0012")
@@ -95,7 +95,7 @@ Partial Public Class FPDCLASSjH30
                     For k As Integer = 0 To 6
                         w_t2(k) = "0"
                     Next
-                    If mySqlDR2.HasRows Then
+                    If mySqlDR2.HasRows AndAlso mySqlDR2.Read() Then
                         If Not IsDBNull(mySqlDR2("t1_J4501")) Then w_t2(0) = mySqlDR2("t1_J4501")
                         If Not IsDBNull(mySqlDR2("t1_J4502")) Then w_t2(1) = mySqlDR2("t1_J4502")
                         If Not IsDBNull(mySqlDR2("t1_J4503")) Then w_t2(2) = mySqlDR2("t1_J4503")

@@ -203,10 +203,13 @@ Partial Public Class FPDCLASSjH30
                     ' 61 slots, of which 0 to 59 are used. Slot = 10*(DIV-2) + k, where k is 0 for
                     ' J0001 and n-10 for J00n. For example, DIV 5 J0015 is 30+5 = 35.
                     Dim strDATA(0 To 60) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+                        strDATA(k) = "0"
+                    Next
 
-                    ' With no joined row every slot stays Nothing. A NULL column likewise leaves
-                    ' only its own slot Nothing.
-                    If rsDB2.HasRows Then
+                    ' With no joined row every slot keeps its start value ("0" for the amounts). A
+                    ' NULL column likewise leaves only its own slot at its start value.
+                    If rsDB2.HasRows AndAlso rsDB2.Read() Then
                         If Not IsDBNull(rsDB2("t1_J0001")) Then strDATA(0) = rsDB2("t1_J0001")
                         If Not IsDBNull(rsDB2("t1_J0011")) Then strDATA(1) = rsDB2("t1_J0011")
                         If Not IsDBNull(rsDB2("t1_J0012")) Then strDATA(2) = rsDB2("t1_J0012")
@@ -294,7 +297,7 @@ Partial Public Class FPDCLASSjH30
                     ' NULL.
                     Dim strJ0151(0 To 1) As String
 
-                    If rsDB2.HasRows Then
+                    If rsDB2.HasRows AndAlso rsDB2.Read() Then
                         If Not IsDBNull(rsDB2("t1_J0151")) Then strJ0151(0) = rsDB2("t1_J0151")
                     End If
 

@@ -89,7 +89,7 @@ Partial Public Class FPDCLASSjH30
                 ''レコード以外の場合
                 Dim g1(10) As String
 
-                If DR1.HasRows Then
+                If DR1.HasRows AndAlso DR1.Read() Then
                     If Not IsDBNull(DR1.Item("t1_J0001")) Then g1(0) = DR1.Item("t1_J0001")
                     If Not IsDBNull(DR1.Item("t1_J0011")) Then g1(1) = DR1.Item("t1_J0011")
                     If Not IsDBNull(DR1.Item("t1_J0012")) Then g1(2) = DR1.Item("t1_J0012")
@@ -110,7 +110,7 @@ Partial Public Class FPDCLASSjH30
                 DR1 = dbj.ExecuteSql2(SQL1)
                 Dim g2(8) As String
 
-                If DR1.HasRows Then
+                If DR1.HasRows AndAlso DR1.Read() Then
                     If Not IsDBNull(DR1.Item("t1_J1501")) Then g2(0) = DR1.Item("t1_J1501")
                     If Not IsDBNull(DR1.Item("t1_J1502")) Then g2(1) = DR1.Item("t1_J1502")
                     If Not IsDBNull(DR1.Item("t1_J1503")) Then g2(2) = DR1.Item("t1_J1503")

@@ -177,7 +177,10 @@ Partial Public Class FPDCLASSjH30
                     ' J0011..J0015=1..5 and J0017..J0019=6..8. For example, t3_J0012 lands at 2 *
                     ' 9 + 2 = 20. The array has 55 slots, but only 0 to 53 are filled.
                     Dim chk(54) As String
-                    If myReader2.HasRows = True Then
+                    For Each k0 As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        chk(k0) = "0"
+                    Next
+                    If myReader2.HasRows = True AndAlso myReader2.Read() Then
                         If IsDBNull(myReader2.Item("t1_J0001")) = False Then chk(0) = myReader2.Item("t1_J0001")
                         If IsDBNull(myReader2.Item("t1_J0011")) = False Then chk(1) = myReader2.Item("t1_J0011")
                         If IsDBNull(myReader2.Item("t1_J0012")) = False Then chk(2) = myReader2.Item("t1_J0012")

@@ -116,7 +116,7 @@ Partial Public Class FPDCLASSjH30
                     For k0 As Integer = 0 To 53
                         If k0 Mod 9 <> 0 Then JISH(k0) = "0"
                     Next
-                    If JISH2.HasRows = True Then
+                    If JISH2.HasRows = True AndAlso JISH2.Read() Then
 
                         ' A NULL amount, or a missing sub-total row, leaves its slot at "0",
                         ' written as zero.

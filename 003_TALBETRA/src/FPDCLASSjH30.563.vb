@@ -100,8 +100,11 @@ Partial Public Class FPDCLASSjH30
                     ' Eleven slots (0 to 10), of which only 0 to 9 are filled. A slot stays
                     ' Nothing when there is no DIV 18 row or when its column is NULL.
                     Dim W_JISY_2101(10) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9}
+                        W_JISY_2101(k) = "0"
+                    Next
 
-                    If DR1.HasRows = False Then
+                    If DR1.Read() = False Then
                     Else
                         If IsDBNull(DR1("t1_J0001")) = False Then
                             W_JISY_2101(0) = DR1("t1_J0001")            '特定収入額（組合負担）
@@ -151,8 +154,11 @@ Partial Public Class FPDCLASSjH30
                     ' Nine slots (0 to 8), of which only 0 to 7 are filled. The same Nothing rule
                     ' applies as for W_JISY_2101.
                     Dim W_JISY_2102(8) As String
+                    For k As Integer = 0 To 7
+                        W_JISY_2102(k) = "0"
+                    Next
 
-                    If DR1.HasRows = False Then
+                    If DR1.Read() = False Then
                     Else
                         If IsDBNull(DR1("t1_J2501")) = False Then
                             W_JISY_2102(0) = DR1("t1_J2501")            '「前期より繰り越された保険料」にかかる国・都道府県負担金

@@ -119,10 +119,12 @@ SQLEXE:
                     'ワークテーブルよりカウント数をセット
 
                     Dim WorkTABLE(54) As String
-                    ' A NULL column, or no joined row at all, leaves its slot Nothing.
-                    ' Decimal.Parse(Nothing) then throws in the formatting below, and the whole
-                    ' call fails through the Catch.
-                    If cn.HasRows Then
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        WorkTABLE(k) = "0"
+                    Next
+                    ' A NULL column, or no joined row at all, leaves an amount slot at "0", and
+                    ' the formatting below writes zero.
+                    If cn.HasRows AndAlso cn.Read() Then
 
                         If IsDBNull(cn!t1_J0001) = False Then
                             WorkTABLE(0) = cn!t1_J0001

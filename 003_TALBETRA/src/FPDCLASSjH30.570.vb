@@ -209,11 +209,14 @@ Partial Public Class FPDCLASSjH30
 
                     ' The slot index is block * 10 + position. Block runs 0 to 5 for t1 to t6;
                     ' position is 0 for J0001 and 1 to 9 for J0011 to J0019. For example, t4.J0013
-                    ' lands in 3 * 10 + 3 = 33. Only slots 0 to 59 are filled, and a slot stays
-                    ' Nothing when its column is NULL or no row came back.
+                    ' lands in 3 * 10 + 3 = 33. Only slots 0 to 59 are filled, and a slot keeps its
+                    ' start value ("0" for the amounts) when its column is NULL or no row came back.
                     Dim strYear(0 To 60) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+                        strYear(k) = "0"
+                    Next
 
-                    If rs2.HasRows = True Then
+                    If rs2.HasRows = True AndAlso rs2.Read() Then
 
                         If Not IsDBNull(rs2("t1_J0001")) Then
                             strYear(0) = rs2("t1_J0001")
@@ -421,7 +424,7 @@ Partial Public Class FPDCLASSjH30
 
                     Dim strYear2(0 To 2 - 1) As String
 
-                    If rs2.HasRows = True Then
+                    If rs2.HasRows = True AndAlso rs2.Read() Then
                         If Not IsDBNull(rs2("t1_J0151")) Then
                             strYear2(0) = rs2("t1_J0151")
                         End If

@@ -111,10 +111,13 @@ Partial Public Class FPDCLASSjH30
                     ' field f lands at (k-1)*9 + f. For example, t3_J0014 is 2*9 + 4 = 22. Slot 54
                     ' is never written.
                     Dim JISmeisaiData(54) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        JISmeisaiData(k) = "0"
+                    Next
 
-                    ' With no inner row, every slot stays Nothing and the numeric formatting below
-                    ' throws.
-                    If kyufuReader.HasRows = True Then
+                    ' With no inner row, every slot keeps its start value and the amounts below are
+                    ' written as zero.
+                    If kyufuReader.HasRows = True AndAlso kyufuReader.Read() Then
                         If IsDBNull(kyufuReader("t1_J0001")) = False Then
                             JISmeisaiData(0) = kyufuReader("t1_J0001")
                         End If

@@ -110,7 +110,7 @@ Partial Public Class FPDCLASSjH30
                     Next
 
                     ' When no companion row comes back, the TOTAL1STR amount slots keep "0".
-                    If rs1.HasRows Then
+                    If rs1.HasRows AndAlso rs1.Read() Then
 
                         If Not IsDBNull(rs1("t1_J0001")) Then
                             TOTAL1STR(0) = rs1("t1_J0001")
@@ -157,7 +157,7 @@ Partial Public Class FPDCLASSjH30
                         TOTAL3STR(k) = "0"
                     Next
 
-                    If rs1.HasRows Then
+                    If rs1.HasRows AndAlso rs1.Read() Then
 
                         If Not IsDBNull(rs1("t1_J3501")) Then
                             TOTAL3STR(0) = rs1("t1_J3501")

@@ -144,7 +144,7 @@ Partial Public Class FPDCLASSjH30
                     For k As Integer = 0 To 59
                         If k Mod 10 <> 0 Then J0001(k) = "0"
                     Next
-                    If Rs2.HasRows Then
+                    If Rs2.HasRows AndAlso Rs2.Read() Then
                         If Not IsDBNull(Rs2("t1_J0001")) Then J0001(0) = Rs2("t1_J0001")
                         If Not IsDBNull(Rs2("t1_J0011")) Then J0001(1) = Rs2("t1_J0011")
                         If Not IsDBNull(Rs2("t1_J0012")) Then J0001(2) = Rs2("t1_J0012")
@@ -223,7 +223,7 @@ Partial Public Class FPDCLASSjH30
                     Dim J0002 As String() = New String(1) {}
                     J0002(0) = "0"
 
-                    If Rs2.HasRows Then
+                    If Rs2.HasRows AndAlso Rs2.Read() Then
                         If Not IsDBNull(Rs2("t1_J0151")) Then J0002(0) = Rs2("t1_J0151")
                     End If
 

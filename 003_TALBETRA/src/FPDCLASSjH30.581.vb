@@ -90,9 +90,10 @@ Partial Public Class FPDCLASSjH30
 
 
                     'テーブル検索
+                    If dbReader2 IsNot Nothing Then dbReader2.Dispose()
                     dbReader2 = dbj.ExecuteSql2(Sqlw)
                     Dim TD As String() = New String(10) {}
-                    If dbReader2.HasRows = True Then
+                    If dbReader2.HasRows = True AndAlso dbReader2.Read() Then
                         If IsDBNull(dbReader2("t1_J0001")) = False Then
                             TD(0) = dbReader2("t1_J0001")
                         End If
@@ -132,9 +133,10 @@ Partial Public Class FPDCLASSjH30
                     Sqlw = Sqlw & " WHERE  t1.NENDO='" & NENDO.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & dbReader("tb1_TCD") & " AND t1.HCD=" & dbReader("tb1_HCD")
 
                     'テーブル検索
+                    If dbReader2 IsNot Nothing Then dbReader2.Dispose()
                     dbReader2 = dbj.ExecuteSql2(Sqlw)
                     Dim TD2 As String() = New String(8) {}
-                    If dbReader2.HasRows = True Then
+                    If dbReader2.HasRows = True AndAlso dbReader2.Read() Then
                         If IsDBNull(dbReader2("t1_J1501")) = False Then
                             TD2(0) = dbReader2("t1_J1501")
                         End If

@@ -99,7 +99,10 @@ Partial Public Class FPDCLASSjH30
                     ' J0019 are positions 1 to 9. For example, DIV 13 J0015 lands at index 25.
                     ' Indexes 0 to 59 are used and index 60 never is.
                     Dim fldBuf(60) As String
-                    If rs2.HasRows Then
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+                        fldBuf(k) = "0"
+                    Next
+                    If rs2.HasRows AndAlso rs2.Read() Then
                         If Not IsDBNull(rs2.Item("t1_J0001")) Then fldBuf(0) = rs2.Item("t1_J0001")
                         If Not IsDBNull(rs2.Item("t1_J0011")) Then fldBuf(1) = rs2.Item("t1_J0011")
                         If Not IsDBNull(rs2.Item("t1_J0012")) Then fldBuf(2) = rs2.Item("t1_J0012")

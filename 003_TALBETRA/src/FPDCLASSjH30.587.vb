@@ -82,7 +82,7 @@ Partial Public Class FPDCLASSjH30
                     For k As Integer = 0 To 8
                         If k Mod 10 <> 0 Then vf(k) = "0"
                     Next
-                    If odr2.HasRows = True Then
+                    If odr2.HasRows = True AndAlso odr2.Read() Then
 
                         If IsDBNull(odr2("t1_J0001")) <> True Then vf(0) = odr2("t1_J0001")
                         If IsDBNull(odr2("t1_J0011")) <> True Then vf(1) = odr2("t1_J0011")
@@ -111,7 +111,7 @@ Partial Public Class FPDCLASSjH30
                     For k As Integer = 0 To 6
                         sumf(k) = "0"
                     Next
-                    If odr2.HasRows = True Then
+                    If odr2.HasRows = True AndAlso odr2.Read() Then
 
                         If IsDBNull(odr2("t1_J4501")) <> True Then sumf(0) = odr2("t1_J4501")
                         If IsDBNull(odr2("t1_J4502")) <> True Then sumf(1) = odr2("t1_J4502")

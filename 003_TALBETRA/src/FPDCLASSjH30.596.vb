@@ -69,7 +69,7 @@ Partial Public Class FPDCLASSjH30
                     ' Entries left unset stay Nothing when the query returns no row or the column
                     ' is DBNull. Slot 9 is never filled.
                     Dim 実績５(9) As String
-                    If dr2.HasRows Then
+                    If dr2.HasRows AndAlso dr2.Read() Then
                         If Not IsDBNull(dr2("t1_J0001")) Then
                             実績５(0) = (dr2("t1_J0001")) '事務費・賃金(給料)
                         End If
@@ -105,9 +105,10 @@ Partial Public Class FPDCLASSjH30
                     tSQL = tSQL & " FROM JISY08KF732 As t1"
                     ' KF732 has no DIV condition, unlike the KF731 detail query above.
                     tSQL = tSQL & " WHERE " & " t1.NENDO='" & wNENDO.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & dr.Item("tb1_TCD") & " AND t1.HCD=" & dr.Item("tb1_HCD") & " AND t1.KBN   = '" & dr.Item("tb1_KBN") & "'"
+                    If dr2 IsNot Nothing Then dr2.Dispose()
                     dr2 = dbj.ExecuteSql2(tSQL)
                     Dim 実績６(7) As String
-                    If dr2.HasRows Then
+                    If dr2.HasRows AndAlso dr2.Read() Then
                         If Not IsDBNull(dr2("t1_J3501")) Then
                             実績６(0) = (dr2("t1_J3501")) 'データヘルスコラボヘルス事業費（都道府県）（健診)
                         End If

@@ -117,7 +117,7 @@ Partial Public Class FPDCLASSjH30
                     For k0 As Integer = 0 To 59
                         If k0 Mod 10 <> 0 Then DATA(k0) = "0"
                     Next
-                    If dr02.HasRows = True Then
+                    If dr02.HasRows = True AndAlso dr02.Read() Then
                         ' Each column is checked for DBNull. A null amount leaves its slot at
                         ' "0" instead of failing the conversion to String.
                         If Not IsDBNull(dr02("t1_J0001")) Then
@@ -315,7 +315,7 @@ Partial Public Class FPDCLASSjH30
                     ' null.
                     Dim DATA_J0151(1) As String
                     DATA_J0151(0) = "0"
-                    If dr02.HasRows = True Then
+                    If dr02.HasRows = True AndAlso dr02.Read() Then
                         If Not IsDBNull(dr02("t1_J0151")) Then
                             DATA_J0151(0) = dr02("t1_J0151")
                         End If

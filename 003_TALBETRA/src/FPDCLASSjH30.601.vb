@@ -106,7 +106,7 @@ Partial Public Class FPDCLASSjH30
                         If k Mod 10 <> 0 Then wFieldName(k) = "0"
                     Next
 
-                    If EDBINF2.HasRows = True Then
+                    If EDBINF2.HasRows = True AndAlso EDBINF2.Read() Then
 
                         If IsDBNull(EDBINF2("t1_J0001")) = False Then wFieldName(0) = EDBINF2("t1_J0001")
                         If IsDBNull(EDBINF2("t1_J0011")) = False Then wFieldName(1) = EDBINF2("t1_J0011")
@@ -139,7 +139,7 @@ Partial Public Class FPDCLASSjH30
                         wFieldName2(k) = "0"
                     Next
 
-                    If EDBINF2.HasRows = True Then
+                    If EDBINF2.HasRows = True AndAlso EDBINF2.Read() Then
 
                         If IsDBNull(EDBINF2("t1_J1501")) = False Then wFieldName2(0) = EDBINF2("t1_J1501")
                         If IsDBNull(EDBINF2("t1_J1502")) = False Then wFieldName2(1) = EDBINF2("t1_J1502")

@@ -132,7 +132,7 @@ Partial Public Class FPDCLASSjH30
                     ' The bound 60 gives 61 slots. Slots 0 to 59 are filled and 60 is left unused.
                     Dim tbjstr(60) As String
 
-                    If objDR.HasRows Then
+                    If objDR.HasRows AndAlso objDR.Read() Then
                         ' Slot = (table number - 1) * 10 + column position, with J0001 at 0 and
                         ' J0011 to J0019 at 1 to 9. For example, t3_J0014 lands in 20 + 4 = 24. A
                         ' null column leaves its slot Nothing.

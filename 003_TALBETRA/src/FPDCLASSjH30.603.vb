@@ -119,12 +119,16 @@ Partial Public Class FPDCLASSjH30
 
                     ' The reader from this query is replaced by the next query's reader at the
                     ' later call. Read its columns before that call.
+                    If dbReader2 IsNot Nothing Then dbReader2.Dispose()
                     dbReader2 = dbj.ExecuteSql2(strSQLhs)
 
-                    ' Every element starts as Nothing. It stays Nothing when the query returns no
+                    ' Every element starts as Nothing. It keeps its start value when the query returns no
                     ' row or the column is null, and only indexes 0 to 9 are filled.
                     Dim 前期及び繰上償還以外(10) As String
-                    If dbReader2.HasRows = True Then
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9}
+                        前期及び繰上償還以外(k) = "0"
+                    Next
+                    If dbReader2.HasRows = True AndAlso dbReader2.Read() Then
                         If Not IsDBNull(dbReader2("t1_J0001")) Then
                             前期及び繰上償還以外(0) = dbReader2("t1_J0001")
                         End If
@@ -171,7 +175,10 @@ Partial Public Class FPDCLASSjH30
                     ' Index 6 and 7 hold J2508 and J2509, and no J2507 is read, so indexes do not
                     ' follow column numbers. Keep this order in step with fields 95 to 102.
                     Dim 後期(8) As String
-                    If dbReader2.HasRows = True Then
+                    For k As Integer = 0 To 7
+                        後期(k) = "0"
+                    Next
+                    If dbReader2.HasRows = True AndAlso dbReader2.Read() Then
                         If Not IsDBNull(dbReader2("t1_J2501")) Then
                             後期(0) = dbReader2("t1_J2501")
                         End If

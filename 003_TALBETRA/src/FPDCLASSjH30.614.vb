@@ -107,7 +107,7 @@ Partial Public Class FPDCLASSjH30
                     For k As Integer = 0 To 9
                         If k Mod 10 <> 0 Then WK_治養(k) = "0"
                     Next
-                    If RS2.HasRows Then
+                    If RS2.HasRows AndAlso RS2.Read() Then
                         '療養Fルーチン　Start ---------------------------------------------------
                         If Not IsDBNull(RS2("t1_J0001")) Then WK_治養(0) = RS2("t1_J0001")
                         If Not IsDBNull(RS2("t1_J0011")) Then WK_治養(1) = RS2("t1_J0011")
@@ -141,7 +141,7 @@ Partial Public Class FPDCLASSjH30
                     For k As Integer = 0 To 7
                         WK_単突(k) = "0"
                     Next
-                    If RS2.HasRows Then
+                    If RS2.HasRows AndAlso RS2.Read() Then
                         '被保険者台帳情報　Start ---------------------------------------------------
                         If Not IsDBNull(RS2("t1_J2501")) Then WK_単突(0) = RS2("t1_J2501")
                         If Not IsDBNull(RS2("t1_J2502")) Then WK_単突(1) = RS2("t1_J2502")

@@ -165,8 +165,11 @@ Partial Public Class FPDCLASSjH30
                     myReader2 = dbj.ExecuteSql2(sql2)
 
                     Dim strWork(54) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        strWork(k) = "0"
+                    Next
 
-                    If myReader2.HasRows = True Then
+                    If myReader2.HasRows = True AndAlso myReader2.Read() Then
                         If Not IsDBNull(myReader2.Item("t1_J0001")) Then strWork(0) = myReader2.Item("t1_J0001")
                         If Not IsDBNull(myReader2.Item("t1_J0011")) Then strWork(1) = myReader2.Item("t1_J0011")
                         If Not IsDBNull(myReader2.Item("t1_J0012")) Then strWork(2) = myReader2.Item("t1_J0012")

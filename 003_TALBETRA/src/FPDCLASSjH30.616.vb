@@ -109,9 +109,10 @@ Partial Public Class FPDCLASSjH30
                     ' Detail rows use DIV 27, while main rows use DIV 26.
                     SqlTxt1 = SqlTxt1 & " AND t1.DIV=1+26"
 
+                    If hRow1 IsNot Nothing Then hRow1.Dispose()
                     hRow1 = dbj.ExecuteSql2(SqlTxt1)
                     ' When no detail row matches, the GJ values stay Nothing.
-                    If hRow1.HasRows = True Then
+                    If hRow1.HasRows = True AndAlso hRow1.Read() Then
                         '件数カウント
                         If Not IsDBNull(hRow1("t1_J0001")) Then
                             GJ0001 = hRow1("t1_J0001")
@@ -147,8 +148,9 @@ Partial Public Class FPDCLASSjH30
                     ' The adjustment table has no DIV condition, unlike the detail query.
                     SqlTxt1 = SqlTxt1 & " FROM JISY08KF732 As t1"
                     SqlTxt1 = SqlTxt1 & " WHERE  t1.NENDO='" & w処理月.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & hRow("tb1_TCD") & " AND t1.HCD=" & hRow("tb1_HCD") & " AND t1.KBN   = '" & hRow("tb1_KBN") & "'"
+                    If hRow1 IsNot Nothing Then hRow1.Dispose()
                     hRow1 = dbj.ExecuteSql2(SqlTxt1)
-                    If hRow1.HasRows = True Then
+                    If hRow1.HasRows = True AndAlso hRow1.Read() Then
                         '件数カウント
                         If Not IsDBNull(hRow1("t1_J3501")) Then
                             GJ3501 = hRow1("t1_J3501")

@@ -111,7 +111,7 @@ Partial Public Class FPDCLASSjH30
                     For k As Integer = 1 To 8
                         KJY(k) = "0"
                     Next
-                    If tdr.HasRows Then
+                    If tdr.HasRows AndAlso tdr.Read() Then
 
                         If Not IsDBNull(tdr("t1_J0001")) Then KJY(0) = tdr("t1_J0001")
                         If Not IsDBNull(tdr("t1_J0011")) Then KJY(1) = tdr("t1_J0011")
@@ -139,7 +139,7 @@ Partial Public Class FPDCLASSjH30
                     For k As Integer = 0 To 6
                         MKJY(k) = "0"
                     Next
-                    If tdr.HasRows Then
+                    If tdr.HasRows AndAlso tdr.Read() Then
 
                         If Not IsDBNull(tdr("t1_J4501")) Then MKJY(0) = tdr("t1_J4501")
                         If Not IsDBNull(tdr("t1_J4502")) Then MKJY(1) = tdr("t1_J4502")

@@ -104,7 +104,7 @@ Partial Public Class FPDCLASSjH30
                     Next
                     ' With no row, every amount slot keeps "0", so an insurer-year without a full
                     ' set of DIV rows writes zeros.
-                    If w_RD2.HasRows = True Then
+                    If w_RD2.HasRows = True AndAlso w_RD2.Read() Then
                         '
                         If IsDBNull(w_RD2("t1_J0001")) = False Then REC_TOTAL(0) = w_RD2("t1_J0001")
                         If IsDBNull(w_RD2("t1_J0011")) = False Then REC_TOTAL(1) = w_RD2("t1_J0011")
@@ -184,7 +184,7 @@ Partial Public Class FPDCLASSjH30
                     '
                     Dim REC_TOTAL_2(1) As String
                     REC_TOTAL_2(0) = "0"
-                    If w_RD2.HasRows = True Then
+                    If w_RD2.HasRows = True AndAlso w_RD2.Read() Then
                         '
                         If IsDBNull(w_RD2("t1_J0151")) = False Then REC_TOTAL_2(0) = w_RD2("t1_J0151")
                         '

@@ -121,7 +121,7 @@ Partial Public Class FPDCLASSjH30
                     Next
 
                     ' If the division join returned no rows, every fpdt amount slot keeps "0".
-                    If dbsyobyo2.HasRows Then
+                    If dbsyobyo2.HasRows AndAlso dbsyobyo2.Read() Then
                         If Not IsDBNull(dbsyobyo2("t1_J0001")) Then
                             fpdt(0) = dbsyobyo2("t1_J0001")
                         End If

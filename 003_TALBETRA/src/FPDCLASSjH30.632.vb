@@ -73,7 +73,7 @@ Partial Public Class FPDCLASSjH30
                     ' throws, which ends the whole run.
                     ReDim JIS0011(10)       '帳票用ワーク初期化
 
-                    If objReader2.HasRows = True Then
+                    If objReader2.HasRows = True AndAlso objReader2.Read() Then
                         'データコピー
                         If Not IsDBNull(objReader2("t1_J0001")) Then JIS0011(0) = objReader2("t1_J0001")    '【3-3】大腿骨部(ｲ) <被保護者>人数
                         If Not IsDBNull(objReader2("t1_J0011")) Then JIS0011(1) = objReader2("t1_J0011")    '【3-3】大腿骨部(ｲ) <被保護者>延べ人数
@@ -99,7 +99,7 @@ Partial Public Class FPDCLASSjH30
                     Dim JIS0012() As String '帳票用ワーク
                     ReDim JIS0012(8)       '帳票用ワーク初期化
 
-                    If objReader2.HasRows = True Then
+                    If objReader2.HasRows = True AndAlso objReader2.Read() Then
                         'データコピー
                         If Not IsDBNull(objReader2("t1_J2501")) Then JIS0012(0) = objReader2("t1_J2501")    '【28】 (ｲ) <被保護者>人数
                         If Not IsDBNull(objReader2("t1_J2502")) Then JIS0012(1) = objReader2("t1_J2502")    '【28】 (ｲ) <被保護者>延べ人数

@@ -80,7 +80,7 @@ Partial Public Class FPDCLASSjH30
                     For k As Integer = 0 To 53
                         If k Mod 9 <> 0 Then hdata(k) = "0"
                     Next
-                    If MySqlDr2.HasRows = True Then
+                    If MySqlDr2.HasRows = True AndAlso MySqlDr2.Read() Then
                         If IsDBNull(MySqlDr2("t1_J0001")) = False Then hdata(0) = MySqlDr2("t1_J0001")
                         If IsDBNull(MySqlDr2("t1_J0011")) = False Then hdata(1) = MySqlDr2("t1_J0011")
                         If IsDBNull(MySqlDr2("t1_J0012")) = False Then hdata(2) = MySqlDr2("t1_J0012")

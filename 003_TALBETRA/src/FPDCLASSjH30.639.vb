@@ -128,7 +128,7 @@ Partial Public Class FPDCLASSjH30
                         If k0 Mod 10 <> 0 Then crk(k0) = "0"
                     Next
 
-                    If Rs1.HasRows Then
+                    If Rs1.HasRows AndAlso Rs1.Read() Then
 
                         If Not IsDBNull(Rs1("t1_J0001")) Then crk(0) = Rs1("t1_J0001")
                         If Not IsDBNull(Rs1("t1_J0011")) Then crk(1) = Rs1("t1_J0011")
@@ -212,7 +212,7 @@ Partial Public Class FPDCLASSjH30
                     ' exists or J0151 is null.
                     Dim crl(1) As String
                     crl(0) = "0"
-                    If Rs1.HasRows Then
+                    If Rs1.HasRows AndAlso Rs1.Read() Then
                         If Not IsDBNull(Rs1("t1_J0151")) Then crl(0) = Rs1("t1_J0151")
                     End If
 

@@ -102,8 +102,8 @@ Partial Public Class FPDCLASSjH30
                     ' ALL layout: the row for DIV 11+k fills slots 10*k to 10*k+9. Slot 10*k
                     ' holds J0001, and slots 10*k+1 to 10*k+9 hold J0011 to J0019. For
                     ' example, t4_J0015 (DIV 14) goes to 30+5 = 35. A null column leaves its
-                    ' slot Nothing. Slot 60 is never written.
-                    If MyOdrTB2.HasRows Then
+                    ' slot at its start value ("0" for the amounts). Slot 60 is never written.
+                    If MyOdrTB2.HasRows AndAlso MyOdrTB2.Read() Then
                         If Not IsDBNull(MyOdrTB2("t1_J0001")) Then ALL(0) = MyOdrTB2("t1_J0001")
                         If Not IsDBNull(MyOdrTB2("t1_J0011")) Then ALL(1) = MyOdrTB2("t1_J0011")
                         If Not IsDBNull(MyOdrTB2("t1_J0012")) Then ALL(2) = MyOdrTB2("t1_J0012")

@@ -128,7 +128,10 @@ Partial Public Class FPDCLASSjH30
                     ' J0001, J0011 to J0015, J0017 to J0019. t1 takes 0 to 8 and t6 takes 45 to
                     ' 53; slot 54 is never written.
                     Dim strDATA(54) As String
-                    If objReader2.HasRows Then
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        strDATA(k) = "0"
+                    Next
+                    If objReader2.HasRows AndAlso objReader2.Read() Then
                         If Not IsDBNull(objReader2("t1_J0001")) Then
                             strDATA(0) = objReader2("t1_J0001")
                         End If

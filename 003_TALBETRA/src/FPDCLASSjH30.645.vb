@@ -107,9 +107,10 @@ Partial Public Class FPDCLASSjH30
                     SqlstrJY = SqlstrJY & " WHERE  t1.NENDO='" & nendo.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & readerJU.Item("tb1_TCD") & " AND t1.HCD=" & readerJU.Item("tb1_HCD")
                     SqlstrJY = SqlstrJY & " AND t1.DIV=1+35"   '人間ドック
                     'ＳＱＬ文生成
+                    If readerJY IsNot Nothing Then readerJY.Dispose()
                     JUF04 = dbj.ExecuteSql2(SqlstrJY)
                     readerJY = JUF04
-                    If readerJY.HasRows Then
+                    If readerJY.HasRows AndAlso readerJY.Read() Then
                         If Not (IsDBNull(readerJY.Item("t1_J0001"))) Then
                             HYF05(0) = CStr(readerJY.Item("t1_J0001"))
                         End If
@@ -146,9 +147,10 @@ Partial Public Class FPDCLASSjH30
                     ' with no DIV filter.
                     SqlstrJY = SqlstrJY & " WHERE  t1.NENDO='" & nendo.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & readerJU.Item("tb1_TCD") & " AND t1.HCD=" & readerJU.Item("tb1_HCD")
                     'ＳＱＬ文生成
+                    If readerJY IsNot Nothing Then readerJY.Dispose()
                     JUF04 = dbj.ExecuteSql2(SqlstrJY)
                     readerJY = JUF04
-                    If readerJY.HasRows Then
+                    If readerJY.HasRows AndAlso readerJY.Read() Then
                         If Not (IsDBNull(readerJY.Item("t1_J4501"))) Then
                             TOKF05(0) = CStr(readerJY.Item("t1_J4501"))
                         End If

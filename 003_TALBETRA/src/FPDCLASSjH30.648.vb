@@ -117,8 +117,11 @@ Partial Public Class FPDCLASSjH30
                     ' holds block t(b+1), column k, where k is 0 for J0001 and 1..9 for
                     ' J0011..J0019. For example, t3_J0015 lands in slot 25.
                     ReDim JBUFFA(60)
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+                        JBUFFA(k) = "0"
+                    Next
 
-                    If rs1.HasRows Then
+                    If rs1.HasRows AndAlso rs1.Read() Then
                         If IsDBNull(rs1("t1_J0001")) = False Then JBUFFA(0) = rs1("t1_J0001")
                         If IsDBNull(rs1("t1_J0011")) = False Then JBUFFA(1) = rs1("t1_J0011")
                         If IsDBNull(rs1("t1_J0012")) = False Then JBUFFA(2) = rs1("t1_J0012")
@@ -199,7 +202,7 @@ Partial Public Class FPDCLASSjH30
                     ' index 0 is filled.
                     ReDim JBUFFC(1)
 
-                    If rs1.HasRows Then
+                    If rs1.HasRows AndAlso rs1.Read() Then
                         If IsDBNull(rs1("t1_J0151")) = False Then JBUFFC(0) = rs1("t1_J0151")
                     End If
 

@@ -129,7 +129,7 @@ Partial Public Class FPDCLASSjH30
                     datardr2 = dbj.ExecuteSql2(strSELECT)
 
                     ' When the child query returns no rows, the teikei slots stay Nothing.
-                    If datardr2.HasRows Then
+                    If datardr2.HasRows AndAlso datardr2.Read() Then
                         If Not IsDBNull(datardr2.Item("t1_J0001")) Then teikei1(0) = datardr2.Item("t1_J0001")
                         If Not IsDBNull(datardr2.Item("t1_J0011")) Then teikei1(1) = datardr2.Item("t1_J0011")
                         If Not IsDBNull(datardr2.Item("t1_J0012")) Then teikei1(2) = datardr2.Item("t1_J0012")
@@ -152,9 +152,10 @@ Partial Public Class FPDCLASSjH30
                         & " t1.NENDO='" & mytime.ToString("yyyy/MM/dd") & "'" _
                         & " AND t1.TCD=" & datardr.Item("tb1_TCD") _
                         & " AND t1.HCD=" & datardr.Item("tb1_HCD")
+                    If datardr2 IsNot Nothing Then datardr2.Dispose()
                     datardr2 = dbj.ExecuteSql2(strSELECT)
 
-                    If datardr2.HasRows Then
+                    If datardr2.HasRows AndAlso datardr2.Read() Then
                         If Not IsDBNull(datardr2.Item("t1_J1501")) Then teikei2(0) = datardr2.Item("t1_J1501")
                         If Not IsDBNull(datardr2.Item("t1_J1502")) Then teikei2(1) = datardr2.Item("t1_J1502")
                         If Not IsDBNull(datardr2.Item("t1_J1503")) Then teikei2(2) = datardr2.Item("t1_J1503")

@@ -139,7 +139,7 @@ Partial Public Class FPDCLASSjH30
 
                         With odReader2
                             ' When there is no row, the whole array is left as Nothing.
-                            If .HasRows Then
+                            If .HasRows AndAlso .Read() Then
 
                                 ' Block 1 (t1, DIV 20 = 01+19): slots 0..8.
                                 If Not IsDBNull(odReader2.Item("t1_J0001")) Then ArySumData(0) = odReader2.Item("t1_J0001")

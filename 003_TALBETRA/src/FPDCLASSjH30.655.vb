@@ -82,12 +82,15 @@ Partial Public Class FPDCLASSjH30
                     ' the DIV 35 row being read.
                     SQL += " AND t1.DIV=1+35"
 
+                    If myReader2 IsNot Nothing Then myReader2.Dispose()
                     myReader2 = dbj.ExecuteSql2(SQL)
-                    ' An element stays Nothing when its column is null or no row came back.
-                    ' Decimal.Parse then throws while the fields are formatted, and the Catch
-                    ' rethrows that exception with the method name.
+                    ' An amount element stays "0" when its column is null or no row came back,
+                    ' and is written as zero.
                     Dim J00(9) As String
-                    If myReader2.HasRows Then
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8}
+                        J00(k) = "0"
+                    Next
+                    If myReader2.HasRows AndAlso myReader2.Read() Then
                         If IsDBNull(myReader2("t1_J0001")) = False Then
                             J00(0) = myReader2("t1_J0001")
                         End If
@@ -126,9 +129,13 @@ Partial Public Class FPDCLASSjH30
                     SQL += " AND t1.HCD=" & myReader("tb1_HCD")
                     ' myReader2 is reassigned here for the JISY08F32A row of the same year,
                     ' prefecture and insurer.
+                    If myReader2 IsNot Nothing Then myReader2.Dispose()
                     myReader2 = dbj.ExecuteSql2(SQL)
                     Dim J45(7) As String
-                    If myReader2.HasRows Then
+                    For k As Integer = 0 To 6
+                        J45(k) = "0"
+                    Next
+                    If myReader2.HasRows AndAlso myReader2.Read() Then
                         If IsDBNull(myReader2("t1_J4501")) = False Then
                             J45(0) = myReader2("t1_J4501")
                         End If

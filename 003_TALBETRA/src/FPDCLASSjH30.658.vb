@@ -161,8 +161,8 @@ Partial Public Class FPDCLASSjH30
                     '-------------------------------------------------------------------------------
                     '　事業状況 1次元レイアウトデータセット
                     '-------------------------------------------------------------------------------
-                    If odrT.HasRows Then    '行が存在するか？ 
-                        ' A NULL column leaves its slot Nothing, not zero or blank. Each value is
+                    If odrT.HasRows AndAlso odrT.Read() Then    '行が存在するか？ 
+                        ' A NULL column leaves its slot at its start value, not zero or blank. Each value is
                         ' carried on as text.
                         If Not IsDBNull(odrT("t1_J0001")) Then
                             MVQTY2T(0) = odrT("t1_J0001")                '予算定額
@@ -376,7 +376,7 @@ Partial Public Class FPDCLASSjH30
                     '-------------------------------------------------------------------------------
                     '　事業状況 1次元レイアウトデータセット
                     '-------------------------------------------------------------------------------
-                    If odrT.HasRows Then    '行が存在するか？ 
+                    If odrT.HasRows AndAlso odrT.Read() Then    '行が存在するか？ 
                         If Not IsDBNull(odrT("t1_J0151")) Then
                             MVQTY4T(0) = odrT("t1_J0151")                '予算定額
                         End If

@@ -148,9 +148,12 @@ Partial Public Class FPDCLASSjH30
                     myReader2 = dbj.ExecuteSql2(mySql)
 
                     ' Ten slots, of which 0 to 8 are used. When there is no comparison row or a
-                    ' column is null, the slot stays Nothing.
+                    ' column is null, the slot keeps its start value.
                     Dim cy(9) As String
-                    If myReader2.HasRows = False Then
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8}
+                        cy(k) = "0"
+                    Next
+                    If myReader2.Read() = False Then
                     Else
                         If IsDBNull(myReader2("t1_J0001")) = False Then
                             cy(0) = myReader2("t1_J0001")
@@ -196,7 +199,10 @@ Partial Public Class FPDCLASSjH30
 
                     ' Eight slots, of which 0 to 6 are used, with the same Nothing rule as cy.
                     Dim cx(7) As String
-                    If myReader2.HasRows = False Then
+                    For k As Integer = 0 To 6
+                        cx(k) = "0"
+                    Next
+                    If myReader2.Read() = False Then
                     Else
                         If IsDBNull(myReader2("t1_J3501")) = False Then
                             cx(0) = myReader2("t1_J3501")

@@ -108,7 +108,7 @@ Partial Public Class FPDCLASSjH30
 
                     Dim T0151() As String = New String(1) {}       '(14)
 
-                    If dbReader1.HasRows() = True Then
+                    If dbReader1.HasRows() = True AndAlso dbReader1.Read() Then
 
                         ' Slot layout is (alias number - 1) * 10 + column position, where J0001 is
                         ' position 0 and J0011 to J0019 are positions 1 to 9. For example,
@@ -189,9 +189,10 @@ Partial Public Class FPDCLASSjH30
                     ' returns no row, or J0151 is NULL, T0151(0) stays Nothing.
                     SQLSTR1 &= " WHERE " & " t1.NENDO='" & W年度.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & dbReader.Item("tb1_TCD") & " AND t1.HCD=" & dbReader.Item("tb1_HCD")
 
+                    If dbReader1 IsNot Nothing Then dbReader1.Dispose()
                     dbReader1 = dbj.ExecuteSql2(SQLSTR1)
 
-                    If dbReader1.HasRows() = True Then
+                    If dbReader1.HasRows() = True AndAlso dbReader1.Read() Then
 
                         If Not IsDBNull(dbReader1.Item("t1_J0151")) Then T0151(0) = dbReader1.Item("t1_J0151")
                     End If

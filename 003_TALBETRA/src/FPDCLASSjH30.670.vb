@@ -127,7 +127,7 @@ Partial Public Class FPDCLASSjH30
                     For k As Integer = 0 To 9
                         If k Mod 10 <> 0 Then sbJ(k) = "0"
                     Next
-                    If dr1.HasRows = True Then
+                    If dr1.HasRows = True AndAlso dr1.Read() Then
                         If IsDBNull(dr1("t1_J0001")) = False Then sbJ(0) = dr1("t1_J0001")
                         If IsDBNull(dr1("t1_J0011")) = False Then sbJ(1) = dr1("t1_J0011")
                         If IsDBNull(dr1("t1_J0012")) = False Then sbJ(2) = dr1("t1_J0012")
@@ -167,7 +167,7 @@ Partial Public Class FPDCLASSjH30
                     For k As Integer = 0 To 7
                         sbS(k) = "0"
                     Next
-                    If dr1.HasRows = True Then
+                    If dr1.HasRows = True AndAlso dr1.Read() Then
                         If IsDBNull(dr1("t1_J1501")) = False Then sbS(0) = dr1("t1_J1501")
                         If IsDBNull(dr1("t1_J1502")) = False Then sbS(1) = dr1("t1_J1502")
                         If IsDBNull(dr1("t1_J1503")) = False Then sbS(2) = dr1("t1_J1503")

@@ -126,7 +126,7 @@ Partial Public Class FPDCLASSjH30
                         If k0 Mod 9 <> 0 Then MyWork(k0) = "0"
                     Next
 
-                    If MyTbl2.HasRows = True Then
+                    If MyTbl2.HasRows = True AndAlso MyTbl2.Read() Then
                         If IsDBNull(MyTbl2("t1_J0001")) = False Then
                             MyWork(0) = MyTbl2("t1_J0001")
                         End If

@@ -104,12 +104,16 @@ Partial Public Class FPDCLASSjH30
 
                     mySQL = mySQL & " AND t1.DIV=1+26"
 
+                    If rsW1 IsNot Nothing Then rsW1.Dispose()
                     rsW1 = dbj.ExecuteSql2(mySQL)
 
-                    ' Ten slots with nine used. An entry stays Nothing when its column is null or
+                    ' Ten slots with nine used. An entry keeps its start value when its column is null or
                     ' no DIV 27 row is found.
                     Dim wk(9) As String
-                    If rsW1.HasRows = True Then
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8}
+                        wk(k) = "0"
+                    Next
+                    If rsW1.HasRows = True AndAlso rsW1.Read() Then
                         If Not IsDBNull(rsW1.Item("t1_J0001")) Then
                             wk(0) = rsW1.Item("t1_J0001")
                         End If
@@ -147,12 +151,16 @@ Partial Public Class FPDCLASSjH30
 
                     ' ↑KBN IS NECESSARY IN THE WHERE PARAM.
 
+                    If rsW1 IsNot Nothing Then rsW1.Dispose()
                     rsW1 = dbj.ExecuteSql2(mySQL)
 
-                    ' Eight slots with seven used. An entry stays Nothing when its column is null
+                    ' Eight slots with seven used. An entry keeps its start value when its column is null
                     ' or no row is found.
                     Dim wk_3(7) As String
-                    If rsW1.HasRows = True Then
+                    For k As Integer = 0 To 6
+                        wk_3(k) = "0"
+                    Next
+                    If rsW1.HasRows = True AndAlso rsW1.Read() Then
                         If Not IsDBNull(rsW1.Item("t1_J3501")) Then
                             wk_3(0) = rsW1.Item("t1_J3501")
                         End If

@@ -83,7 +83,7 @@ Partial Public Class FPDCLASSjH30
                     CDWT = dbj.ExecuteSql2(wsql2)
                     ' Any amount that is NULL stays "0" in c1, and every amount does when the
                     ' join finds no row.
-                    If CDWT.HasRows Then
+                    If CDWT.HasRows AndAlso CDWT.Read() Then
                         If IsDBNull(CDWT("t1_J0001")) = False Then c1(0) = CDWT("t1_J0001")
                         If IsDBNull(CDWT("t1_J0011")) = False Then c1(1) = CDWT("t1_J0011")
                         If IsDBNull(CDWT("t1_J0012")) = False Then c1(2) = CDWT("t1_J0012")
@@ -165,7 +165,7 @@ Partial Public Class FPDCLASSjH30
                     ' "0" and is still passed to slot 140.
                     Dim c7 As String() = New String(1) {}
                     c7(0) = "0"
-                    If CDWT.HasRows Then
+                    If CDWT.HasRows AndAlso CDWT.Read() Then
                         If IsDBNull(CDWT("t1_J0151")) = False Then c7(0) = CDWT("t1_J0151")
                     End If
 

@@ -102,7 +102,7 @@ Partial Public Class FPDCLASSjH30
                     For k As Integer = 0 To 9
                         If k Mod 10 <> 0 Then W(k) = "0"
                     Next
-                    If sqlRd2.HasRows Then
+                    If sqlRd2.HasRows AndAlso sqlRd2.Read() Then
                         If Not (IsDBNull(sqlRd2("t1_J0001"))) Then W(0) = sqlRd2("t1_J0001")
                         If Not (IsDBNull(sqlRd2("t1_J0011"))) Then W(1) = sqlRd2("t1_J0011")
                         If Not (IsDBNull(sqlRd2("t1_J0012"))) Then W(2) = sqlRd2("t1_J0012")
@@ -136,7 +136,7 @@ Partial Public Class FPDCLASSjH30
                     For k As Integer = 0 To 7
                         S(k) = "0"
                     Next
-                    If sqlRd2.HasRows Then
+                    If sqlRd2.HasRows AndAlso sqlRd2.Read() Then
                         If Not (IsDBNull(sqlRd2("t1_J1501"))) Then S(0) = sqlRd2("t1_J1501")
                         If Not (IsDBNull(sqlRd2("t1_J1502"))) Then S(1) = sqlRd2("t1_J1502")
                         If Not (IsDBNull(sqlRd2("t1_J1503"))) Then S(2) = sqlRd2("t1_J1503")

@@ -215,7 +215,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' When the join returns no row, every amount slot keeps "0" and is written
                     ' as zero, as for a NULL column.
-                    If OdrData2.HasRows = True Then
+                    If OdrData2.HasRows = True AndAlso OdrData2.Read() Then
                         ' A NULL amount leaves its slot at "0".
                         If IsDBNull(OdrData2("t1_J0001")) = False Then
                             strT(0) = OdrData2("t1_J0001")

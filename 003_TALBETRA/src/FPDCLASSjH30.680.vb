@@ -96,9 +96,10 @@ Partial Public Class FPDCLASSjH30
                     AITE &= " AND t1.DIV=1+17"
 
                     'クエリー実行
+                    If dr2 IsNot Nothing Then dr2.Dispose()
                     dr2 = dbj.ExecuteSql2(AITE)
 
-                    If dr2.HasRows Then
+                    If dr2.HasRows AndAlso dr2.Read() Then
                         If Not IsDBNull(dr2("t1_J0001")) Then
                             z41(0) = dr2("t1_J0001")
                         End If
@@ -138,9 +139,10 @@ Partial Public Class FPDCLASSjH30
                     AITE &= " WHERE  t1.NENDO='" & GYMD.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & dr("tb1_TCD") & " AND t1.HCD=" & dr("tb1_HCD")
 
                     'クエリー実行
+                    If dr2 IsNot Nothing Then dr2.Dispose()
                     dr2 = dbj.ExecuteSql2(AITE)
 
-                    If dr2.HasRows Then
+                    If dr2.HasRows AndAlso dr2.Read() Then
                         If Not IsDBNull(dr2("t1_J2501")) Then
                             z42(0) = dr2("t1_J2501")
                         End If

@@ -154,7 +154,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' When the detail query returns no rows, the J slots stay Nothing, and the
                     ' formatting below still runs for this record.
-                    If objrd2.HasRows Then
+                    If objrd2.HasRows AndAlso objrd2.Read() Then
 
                         If IsDBNull(objrd2("t1_J0001")) = False Then
                             J(0) = objrd2("t1_J0001")

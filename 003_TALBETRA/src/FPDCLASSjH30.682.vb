@@ -91,13 +91,17 @@ Partial Public Class FPDCLASSjH30
                     ' insurer, and its figures go to fields 48 and 85 to 92.
                     SQLtxt1 += " AND t1.DIV=1+26"
 
+                    If OdbcDataReader2 IsNot Nothing Then OdbcDataReader2.Dispose()
                     OdbcDataReader2 = dbj.ExecuteSql2(SQLtxt1)
 
-                    ' Slots stay Nothing when there is no row or the column is DBNull.
+                    ' Slots keep their start value when there is no row or the column is DBNull.
                     Dim WK_ZJA21(9) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8}
+                        WK_ZJA21(k) = "0"
+                    Next
                     Dim wsJ0001 As String, wsJ0011 As String, wsJ0012 As String, wsJ0013 As String, wsJ0014 As String, wsJ0015 As String, wsJ0017 As String, wsJ0018 As String, wsJ0019 As String
 
-                    If OdbcDataReader2.HasRows = True Then
+                    If OdbcDataReader2.HasRows = True AndAlso OdbcDataReader2.Read() Then
                         If IsDBNull(OdbcDataReader2("t1_J0001")) = False Then WK_ZJA21(0) = OdbcDataReader2("t1_J0001")
                         If IsDBNull(OdbcDataReader2("t1_J0011")) = False Then WK_ZJA21(1) = OdbcDataReader2("t1_J0011")
                         If IsDBNull(OdbcDataReader2("t1_J0012")) = False Then WK_ZJA21(2) = OdbcDataReader2("t1_J0012")
@@ -118,7 +122,10 @@ Partial Public Class FPDCLASSjH30
                     OdbcDataReader2 = dbj.ExecuteSql2(SQLtxt1)
 
                     Dim WK_ZJA22(7) As String
-                    If OdbcDataReader2.HasRows = True Then
+                    For k As Integer = 0 To 6
+                        WK_ZJA22(k) = "0"
+                    Next
+                    If OdbcDataReader2.HasRows = True AndAlso OdbcDataReader2.Read() Then
                         If IsDBNull(OdbcDataReader2("t1_J3501")) = False Then WK_ZJA22(0) = OdbcDataReader2("t1_J3501")
                         If IsDBNull(OdbcDataReader2("t1_J3502")) = False Then WK_ZJA22(1) = OdbcDataReader2("t1_J3502")
                         If IsDBNull(OdbcDataReader2("t1_J3503")) = False Then WK_ZJA22(2) = OdbcDataReader2("t1_J3503")

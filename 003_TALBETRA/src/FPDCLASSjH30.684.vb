@@ -95,7 +95,7 @@ Partial Public Class FPDCLASSjH30
                         If k Mod 10 <> 0 Then ORYOU(k) = "0"
                     Next
 
-                    If SR.HasRows = True Then
+                    If SR.HasRows = True AndAlso SR.Read() Then
                         If IsDBNull(SR("t1_J0001")) = False Then
                             ORYOU(0) = SR("t1_J0001")
                         End If
@@ -142,7 +142,7 @@ Partial Public Class FPDCLASSjH30
                         ISHI(k) = "0"
                     Next
 
-                    If SR.HasRows = True Then
+                    If SR.HasRows = True AndAlso SR.Read() Then
                         If IsDBNull(SR("t1_J4501")) = False Then
                             ISHI(0) = SR("t1_J4501")
                         End If

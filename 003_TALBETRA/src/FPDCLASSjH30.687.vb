@@ -169,7 +169,7 @@ Partial Public Class FPDCLASSjH30
                     For k As Integer = 0 To 59
                         If k Mod 10 <> 0 Then t1j(k) = "0"
                     Next
-                    If Da5.HasRows = True Then
+                    If Da5.HasRows = True AndAlso Da5.Read() Then
 
                         If IsDBNull(Da5("t1_J0001")) = False Then t1j(0) = Da5("t1_J0001")
                         If IsDBNull(Da5("t1_J0011")) = False Then t1j(1) = Da5("t1_J0011")
@@ -255,7 +255,7 @@ Partial Public Class FPDCLASSjH30
 
                     Dim t2j(1) As String
                     t2j(0) = "0"
-                    If Da7.HasRows = True Then
+                    If Da7.HasRows = True AndAlso Da7.Read() Then
                         If IsDBNull(Da7("t1_J0151")) = False Then t2j(0) = Da7("t1_J0151")
 
                     End If

@@ -95,7 +95,7 @@ Partial Public Class FPDCLASSjH30
                     For k As Integer = 0 To 9
                         If k Mod 10 <> 0 Then wARY(k) = "0"
                     Next
-                    If SSD.HasRows Then
+                    If SSD.HasRows AndAlso SSD.Read() Then
                         If IsDBNull(SSD("t1_J0001")) = False Then
                             wARY(0) = SSD("t1_J0001")
                         End If
@@ -151,7 +151,7 @@ Partial Public Class FPDCLASSjH30
                     For k As Integer = 0 To 7
                         wARY2(k) = "0"
                     Next
-                    If SSD.HasRows Then
+                    If SSD.HasRows AndAlso SSD.Read() Then
                         If IsDBNull(SSD("t1_J2501")) = False Then
                             wARY2(0) = SSD("t1_J2501")
                         End If

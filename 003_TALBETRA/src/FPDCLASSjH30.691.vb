@@ -108,7 +108,7 @@ Partial Public Class FPDCLASSjH30
                     ' to J0015, J0017 to J0019. So t3_J0013 goes to 9*2+3 = 21. A null column
                     ' leaves its entry Nothing.
                     ReDim stSet_1(54)
-                    If OdrData2.HasRows Then
+                    If OdrData2.HasRows AndAlso OdrData2.Read() Then
                         If Not IsDBNull(OdrData2("t1_J0001")) Then
                             stSet_1(0) = CType(OdrData2("t1_J0001"), String)
                         End If

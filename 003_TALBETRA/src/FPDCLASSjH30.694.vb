@@ -94,7 +94,10 @@ Partial Public Class FPDCLASSjH30
                     ' Only slots 0 to 8 are used. A missing row or a NULL column leaves its slot
                     ' as Nothing.
                     Dim AA(9) As String
-                    If dbReader2.HasRows = True Then
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8}
+                        AA(k) = "0"
+                    Next
+                    If dbReader2.HasRows = True AndAlso dbReader2.Read() Then
                         If IsDBNull(dbReader2.Item("t1_J0001")) = False Then
                             AA(0) = dbReader2.Item("t1_J0001")
                         End If
@@ -137,7 +140,10 @@ Partial Public Class FPDCLASSjH30
                     dbReader2 = dbj.ExecuteSql2(hsql)
                     ' Only slots 0 to 6 are used, in the same way as AA.
                     Dim BB(7) As String
-                    If dbReader2.HasRows = True Then
+                    For k As Integer = 0 To 6
+                        BB(k) = "0"
+                    Next
+                    If dbReader2.HasRows = True AndAlso dbReader2.Read() Then
                         If IsDBNull(dbReader2.Item("t1_J4501")) = False Then
                             BB(0) = dbReader2.Item("t1_J4501")
                         End If

@@ -238,12 +238,15 @@ Partial Public Class FPDCLASSjH30
 
                     ' Slot index = (alias number - 1) * 10 + position, where position 0 is J0001
                     ' and positions 1 to 9 are J0011 to J0019. For example, t4_J0013 lands in 3 *
-                    ' 10 + 3 = 33. Index 60 is never filled. A NULL column leaves its slot
-                    ' Nothing.
+                    ' 10 + 3 = 33. Index 60 is never filled. A NULL column leaves its slot at its
+                    ' start value ("0" for the amounts).
                     Dim J_DW(0 To 60) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+                        J_DW(k) = "0"
+                    Next
 
-                    If odrB.HasRows Then
-                        ' Skipping NULLs keeps the slot as Nothing instead of DBNull, so later
+                    If odrB.HasRows AndAlso odrB.Read() Then
+                        ' Skipping NULLs keeps the slot at its start value instead of DBNull, so later
                         ' string handling never sees a DBNull value.
                         If IsDBNull(odrB("t1_J0001")) = False Then
                             J_DW(0) = odrB("t1_J0001")              '収入
@@ -452,7 +455,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' A NULL J0151 leaves J_DWS(0) as Nothing rather than DBNull, which is what
                     ' lets CDbl treat it as zero.
-                    If odrB.HasRows Then
+                    If odrB.HasRows AndAlso odrB.Read() Then
                         '現物給付
                         If IsDBNull(odrB("t1_J0151")) = False Then
                             J_DWS(0) = odrB("t1_J0151")

@@ -105,7 +105,7 @@ Partial Public Class FPDCLASSjH30
                     ' column is null. Only slots 0 to 9 are used.
                     ReDim w_ASY01(10)
 
-                    If cn2.HasRows Then
+                    If cn2.HasRows AndAlso cn2.Read() Then
 
                         If Not IsDBNull(cn2("t1_J0001")) = True Then
                             w_ASY01(0) = cn2("t1_J0001")
@@ -172,7 +172,7 @@ Partial Public Class FPDCLASSjH30
                     ' Reset for each row in the same way as w_ASY01. Only slots 0 to 7 are used.
                     ReDim w_ASY15(8)
 
-                    If cn2.HasRows Then
+                    If cn2.HasRows AndAlso cn2.Read() Then
 
                         If Not IsDBNull(cn2("t1_J1501")) = True Then
                             w_ASY15(0) = cn2("t1_J1501")

@@ -107,7 +107,7 @@ Partial Public Class FPDCLASSjH30
                     Next
                     ' If there is no row, or an amount column is NULL, the matching slots keep
                     ' "0".
-                    If DR2.HasRows Then
+                    If DR2.HasRows AndAlso DR2.Read() Then
 
                         If IsDBNull(DR2("t1_J0001")) = False Then
                             t(0) = DR2("t1_J0001")

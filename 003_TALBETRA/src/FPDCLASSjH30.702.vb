@@ -86,7 +86,7 @@ Partial Public Class FPDCLASSjH30
                     ' Entries stay Nothing when there is no row or the field is null.
                     ' Decimal.Parse below then fails and the whole call throws, so every field is
                     ' required.
-                    If MyReader2.HasRows = True Then
+                    If MyReader2.HasRows = True AndAlso MyReader2.Read() Then
                         If Not IsDBNull(MyReader2("t1_J0001")) Then sJYOY(0) = MyReader2("t1_J0001")
                         If Not IsDBNull(MyReader2("t1_J0011")) Then sJYOY(1) = MyReader2("t1_J0011")
                         If Not IsDBNull(MyReader2("t1_J0012")) Then sJYOY(2) = MyReader2("t1_J0012")
@@ -105,7 +105,7 @@ Partial Public Class FPDCLASSjH30
                     MyReader2 = dbj.ExecuteSql2(strSQL2)
                     Dim sT2JYOY() As String
                     ReDim sT2JYOY(7)
-                    If MyReader2.HasRows = True Then
+                    If MyReader2.HasRows = True AndAlso MyReader2.Read() Then
                         If Not IsDBNull(MyReader2("t1_J3501")) Then sT2JYOY(0) = MyReader2("t1_J3501")
                         If Not IsDBNull(MyReader2("t1_J3502")) Then sT2JYOY(1) = MyReader2("t1_J3502")
                         If Not IsDBNull(MyReader2("t1_J3503")) Then sT2JYOY(2) = MyReader2("t1_J3503")

@@ -116,7 +116,10 @@ Partial Public Class FPDCLASSjH30
                     dataRead2 = dbj.ExecuteSql2(strSQL2)
 
                     Dim vF2(9) As String
-                    If dataRead2.HasRows = True Then      'データがある場合
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8}
+                        vF2(k) = "0"
+                    Next
+                    If dataRead2.HasRows = True AndAlso dataRead2.Read() Then      'データがある場合
                         'クエリーで取得できなかった場合、値にnullが返ってくる（nullがエラー）
                         'これを回避するための処理をしている。
                         If Not IsDBNull(dataRead2("t1_J0001")) Then vF2(0) = dataRead2("t1_J0001")
@@ -170,7 +173,7 @@ Partial Public Class FPDCLASSjH30
                     Dim vF20 As String
 
                     Dim vF2F3(8 - 1) As String
-                    If dataRead2.HasRows = True Then      'データがある場合
+                    If dataRead2.HasRows = True AndAlso dataRead2.Read() Then      'データがある場合
                         If Not IsDBNull(dataRead2("t1_J4501")) Then vF2F3(0) = dataRead2("t1_J4501")
                         If Not IsDBNull(dataRead2("t1_J4502")) Then vF2F3(1) = dataRead2("t1_J4502")
                         If Not IsDBNull(dataRead2("t1_J4503")) Then vF2F3(2) = dataRead2("t1_J4503")

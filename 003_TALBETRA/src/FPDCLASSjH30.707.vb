@@ -85,7 +85,7 @@ Partial Public Class FPDCLASSjH30
                     For k As Integer = 0 To 59
                         If k Mod 10 <> 0 Then jisyf(k) = "0"
                     Next
-                    If rs2.HasRows Then
+                    If rs2.HasRows AndAlso rs2.Read() Then
                         '================================================================================
                         '人員
                         If IsDBNull(rs2("t1_J0001")) = False Then jisyf(0) = rs2("t1_J0001")
@@ -169,7 +169,7 @@ Partial Public Class FPDCLASSjH30
                     Dim JISY42B As String() = New String(1) {}
                     JISY42B(0) = "0"
 
-                    If rs2.HasRows Then
+                    If rs2.HasRows AndAlso rs2.Read() Then
                         If IsDBNull(rs2("t1_J0151")) = False Then JISY42B(0) = rs2("t1_J0151")
                     End If
 

@@ -122,7 +122,7 @@ Partial Public Class FPDCLASSjH30
                     ' to 10*(K-1)+9 in the order J0001, J0011 … J0019; for example, t3_J0015 lands
                     ' in JJ(25).
                     Dim JJ(60) As String
-                    If jisydr02.HasRows = True Then
+                    If jisydr02.HasRows = True AndAlso jisydr02.Read() Then
                         ' A NULL column leaves its slot Nothing. For the numeric fields that
                         ' Nothing later reaches the sign test and Decimal.Parse, which throws, so
                         ' a single NULL stops the whole run through the Catch.

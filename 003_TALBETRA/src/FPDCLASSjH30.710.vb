@@ -68,7 +68,7 @@ Partial Public Class FPDCLASSjH30
                     For k As Integer = 0 To 9
                         If k Mod 10 <> 0 Then t1_J00(k) = "0"
                     Next
-                    If dr1.HasRows = True Then
+                    If dr1.HasRows = True AndAlso dr1.Read() Then
                         If Not IsDBNull(dr1("t1_J0001")) Then
                             t1_J00(0) = dr1("t1_J0001")
                         End If
@@ -115,7 +115,7 @@ Partial Public Class FPDCLASSjH30
                     For k As Integer = 0 To 7
                         t1_J25(k) = "0"
                     Next
-                    If dr1.HasRows = True Then
+                    If dr1.HasRows = True AndAlso dr1.Read() Then
                         If Not IsDBNull(dr1("t1_J2501")) Then
                             t1_J25(0) = dr1("t1_J2501")
                         End If

@@ -121,11 +121,15 @@ Partial Public Class FPDCLASSjH30
                     ' DIV 1+8 (9) selects the comparison row for the same year and insurer, while
                     ' the outer query reads DIV=8.
                     strSQL2 = strSQL2 & " AND t1.DIV=1+8"
+                    If objReader2 IsNot Nothing Then objReader2.Dispose()
                     objReader2 = dbj.ExecuteSql2(strSQL2)
-                    ' Declared inside the loop, so each insurer starts with an empty array and
+                    ' Declared inside the loop, so each insurer starts with the amounts at "0" and
                     ' never inherits the previous insurer's values.
                     Dim J107wk(19) As String
-                    If objReader2.HasRows = True Then
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9}
+                        J107wk(k) = "0"
+                    Next
+                    If objReader2.HasRows = True AndAlso objReader2.Read() Then
 
 
                         If IsDBNull(objReader2("t1_J0001")) Then
@@ -191,8 +195,11 @@ Partial Public Class FPDCLASSjH30
                     ' Index 0 is unused. Slots 1..8 hold J1501..J1506, J1508 and J1509; J1507 is
                     ' not read.
                     Dim FPSYU_xmlwk(9) As String
+                    For k As Integer = 1 To 8
+                        FPSYU_xmlwk(k) = "0"
+                    Next
 
-                    If objReader2.HasRows = True Then
+                    If objReader2.HasRows = True AndAlso objReader2.Read() Then
 
                         If IsDBNull(objReader2("t1_J1501")) Then
                         Else

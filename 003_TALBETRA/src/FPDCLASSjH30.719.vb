@@ -128,7 +128,7 @@ Partial Public Class FPDCLASSjH30
                         If k0 Mod 10 <> 0 Then JD(k0) = "0"
                     Next
 
-                    If adoRsTOKUTEI_J.HasRows = True Then
+                    If adoRsTOKUTEI_J.HasRows = True AndAlso adoRsTOKUTEI_J.Read() Then
                         ' Slot JD(10*k + i): k is the alias number minus one (t1 = 0 up to t6 =
                         ' 5), and i is 0 for J0001 and 1 to 9 for J0011 to J0019. For example,
                         ' JD(23) is t3.J0013. A NULL amount leaves its slot at "0".

@@ -101,7 +101,7 @@ Partial Public Class FPDCLASSjH30
                         If k Mod 10 <> 0 Then 合計値(k) = "0"
                     Next
                     ' When no row matches, every amount slot keeps "0" and is written as zero.
-                    If tb2.HasRows Then
+                    If tb2.HasRows AndAlso tb2.Read() Then
                         If IsDBNull(tb2("t1_J0001")) <> True Then
                             合計値(0) = tb2("t1_J0001")
                         End If
@@ -157,7 +157,7 @@ Partial Public Class FPDCLASSjH30
                     For k As Integer = 1 To 8
                         限度額所属(k) = "0"
                     Next
-                    If tb2.HasRows Then
+                    If tb2.HasRows AndAlso tb2.Read() Then
                         If IsDBNull(tb2("t1_J2501")) <> True Then
                             限度額所属(1) = tb2("t1_J2501")
                         End If

@@ -114,7 +114,7 @@ Partial Public Class FPDCLASSjH30
                     For k As Integer = 0 To 8
                         If k Mod 10 <> 0 Then sho(k) = "0"
                     Next
-                    If RS2.HasRows Then
+                    If RS2.HasRows AndAlso RS2.Read() Then
                         If IsDBNull(RS2("t1_J0001")) = False Then sho(0) = RS2("t1_J0001")
                         If IsDBNull(RS2("t1_J0011")) = False Then sho(1) = RS2("t1_J0011")
                         If IsDBNull(RS2("t1_J0012")) = False Then sho(2) = RS2("t1_J0012")
@@ -142,7 +142,7 @@ Partial Public Class FPDCLASSjH30
                     For k As Integer = 0 To 6
                         sho2(k) = "0"
                     Next
-                    If RS2.HasRows Then
+                    If RS2.HasRows AndAlso RS2.Read() Then
                         If IsDBNull(RS2("t1_J4501")) = False Then sho2(0) = RS2("t1_J4501")
                         If IsDBNull(RS2("t1_J4502")) = False Then sho2(1) = RS2("t1_J4502")
                         If IsDBNull(RS2("t1_J4503")) = False Then sho2(2) = RS2("t1_J4503")

@@ -167,7 +167,7 @@ Partial Public Class FPDCLASSjH30
                     For k0 As Integer = 0 To 59
                         If k0 Mod 10 <> 0 Then cs(k0) = "0"
                     Next
-                    If dbREADER1.HasRows = True Then
+                    If dbREADER1.HasRows = True AndAlso dbREADER1.Read() Then
 
                         If Not IsDBNull(dbREADER1("t1_J0001")) Then
                             cs(0) = dbREADER1("t1_J0001")
@@ -367,7 +367,7 @@ Partial Public Class FPDCLASSjH30
                     dbREADER1 = dbj.ExecuteSql2(SQL1)
                     Dim cs1(1) As String
                     cs1(0) = "0"
-                    If dbREADER1.HasRows = True Then
+                    If dbREADER1.HasRows = True AndAlso dbREADER1.Read() Then
 
                         If Not IsDBNull(dbREADER1("t1_J0151")) Then
                             cs1(0) = dbREADER1("t1_J0151")

@@ -125,7 +125,7 @@ Partial Public Class FPDCLASSjH30
                     For k As Integer = 0 To 9
                         If k Mod 10 <> 0 Then J09F21_J0001(k) = "0"
                     Next
-                    If RS2.HasRows = True Then
+                    If RS2.HasRows = True AndAlso RS2.Read() Then
                         If IsDBNull(RS2("t1_J0001")) <> True Then J09F21_J0001(0) = RS2("t1_J0001")
                         If IsDBNull(RS2("t1_J0011")) <> True Then J09F21_J0001(1) = RS2("t1_J0011")
                         If IsDBNull(RS2("t1_J0012")) <> True Then J09F21_J0001(2) = RS2("t1_J0012")
@@ -159,7 +159,7 @@ Partial Public Class FPDCLASSjH30
                     For k As Integer = 0 To 7
                         J09F22_J1501(k) = "0"
                     Next
-                    If RS2.HasRows = True Then
+                    If RS2.HasRows = True AndAlso RS2.Read() Then
                         If IsDBNull(RS2("t1_J1501")) <> True Then J09F22_J1501(0) = RS2("t1_J1501")
                         If IsDBNull(RS2("t1_J1502")) <> True Then J09F22_J1501(1) = RS2("t1_J1502")
                         If IsDBNull(RS2("t1_J1503")) <> True Then J09F22_J1501(2) = RS2("t1_J1503")

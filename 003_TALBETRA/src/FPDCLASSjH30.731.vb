@@ -106,7 +106,7 @@ Partial Public Class FPDCLASSjH30
                     For k As Integer = 0 To 9
                         If k Mod 10 <> 0 Then f1ｼｭｻｲ(k) = "0"
                     Next
-                    If myreadertb2.HasRows Then
+                    If myreadertb2.HasRows AndAlso myreadertb2.Read() Then
 
                         If IsDBNull(myreadertb2("t1_J0001")) = False Then
                             f1ｼｭｻｲ(0) = myreadertb2("t1_J0001")
@@ -158,7 +158,7 @@ Partial Public Class FPDCLASSjH30
                     For k As Integer = 0 To 7
                         f2ｼｭｻｲ(k) = "0"
                     Next
-                    If myreadertb2.HasRows Then
+                    If myreadertb2.HasRows AndAlso myreadertb2.Read() Then
 
                         If IsDBNull(myreadertb2("t1_J2501")) = False Then
                             f2ｼｭｻｲ(0) = myreadertb2("t1_J2501")

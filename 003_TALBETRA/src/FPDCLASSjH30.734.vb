@@ -109,10 +109,15 @@ Partial Public Class FPDCLASSjH30
                     strSQL2 = strSQL2 & " WHERE  t1.NENDO='" & 年度.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & myReader1("tb1_TCD") & " AND t1.HCD=" & myReader1("tb1_HCD")
                     strSQL2 = strSQL2 & " AND t1.DIV=1+53"
 
+                    If myReader2 IsNot Nothing Then myReader2.Dispose()
                     myReader2 = dbj.ExecuteSql2(strSQL2)
-                    ' A slot stays Nothing when the row is absent or the column is NULL.
+                    ' A slot keeps its start value ("0" for the amounts) when the row is absent or
+                    ' the column is NULL.
                     Dim EditJSET1(9) As String
-                    If myReader2.HasRows = True Then
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8}
+                        EditJSET1(k) = "0"
+                    Next
+                    If myReader2.HasRows = True AndAlso myReader2.Read() Then
                         If IsDBNull(myReader2("t1_J0001")) = False Then EditJSET1(0) = myReader2("t1_J0001")
                         If IsDBNull(myReader2("t1_J0011")) = False Then EditJSET1(1) = myReader2("t1_J0011")
                         If IsDBNull(myReader2("t1_J0012")) = False Then EditJSET1(2) = myReader2("t1_J0012")
@@ -130,9 +135,13 @@ Partial Public Class FPDCLASSjH30
                     ' JISY09F22 has no DIV filter.
                     strSQL2 = strSQL2 & " WHERE  t1.NENDO='" & 年度.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & myReader1("tb1_TCD") & " AND t1.HCD=" & myReader1("tb1_HCD")
 
+                    If myReader2 IsNot Nothing Then myReader2.Dispose()
                     myReader2 = dbj.ExecuteSql2(strSQL2)
                     Dim EditJSET2(7) As String
-                    If myReader2.HasRows = True Then
+                    For k As Integer = 0 To 6
+                        EditJSET2(k) = "0"
+                    Next
+                    If myReader2.HasRows = True AndAlso myReader2.Read() Then
                         If IsDBNull(myReader2("t1_J4501")) = False Then EditJSET2(0) = myReader2("t1_J4501")
                         If IsDBNull(myReader2("t1_J4502")) = False Then EditJSET2(1) = myReader2("t1_J4502")
                         If IsDBNull(myReader2("t1_J4503")) = False Then EditJSET2(2) = myReader2("t1_J4503")

@@ -110,8 +110,11 @@ Partial Public Class FPDCLASSjH30
                     ' and J0011 to J0019 are positions 1 to 9. For example, t3_J0014 is DIV 4 and
                     ' lands in slot 2 * 10 + 4 = 24. Only slots 0 to 59 are filled here.
                     Dim ARCODE1(60) As String
-                    If dbReader1.HasRows Then
-                        ' Null columns are skipped, so the slot keeps Nothing rather than DBNull.
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+                        ARCODE1(k) = "0"
+                    Next
+                    If dbReader1.HasRows AndAlso dbReader1.Read() Then
+                        ' Null columns are skipped, so the slot keeps its start value rather than DBNull.
                         If Not IsDBNull(dbReader1("t1_J0001")) Then
                             ARCODE1(0) = dbReader1("t1_J0001")
                         End If
@@ -312,7 +315,7 @@ Partial Public Class FPDCLASSjH30
                     ' Only slot 0 is used. It stays Nothing when JISY09F22B has no row or J0151 is
                     ' null.
                     Dim ARCODE2(1) As String
-                    If dbReader1.HasRows Then
+                    If dbReader1.HasRows AndAlso dbReader1.Read() Then
                         If Not IsDBNull(dbReader1("t1_J0151")) Then
                             ARCODE2(0) = dbReader1("t1_J0151")
                         End If

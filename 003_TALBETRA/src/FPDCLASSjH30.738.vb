@@ -212,7 +212,7 @@ Partial Public Class FPDCLASSjH30
 
 
                         '該当データあり
-                        If (DR2.HasRows) Then
+                        If (DR2.HasRows AndAlso DR2.Read()) Then
 
 
                             '該当データを変数へ

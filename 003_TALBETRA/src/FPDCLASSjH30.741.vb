@@ -123,7 +123,7 @@ Partial Public Class FPDCLASSjH30
                     For k As Integer = 0 To 8
                         If k Mod 10 <> 0 Then 商品売上額計(k) = "0"
                     Next
-                    If reci.HasRows = True Then
+                    If reci.HasRows = True AndAlso reci.Read() Then
                         If IsDBNull(reci("t1_J0001")) = False Then
                             商品売上額計(0) = reci("t1_J0001")
                         End If
@@ -175,7 +175,7 @@ Partial Public Class FPDCLASSjH30
                     For k As Integer = 0 To 6
                         全品売上額計(k) = "0"
                     Next
-                    If reci.HasRows = True Then
+                    If reci.HasRows = True AndAlso reci.Read() Then
                         If IsDBNull(reci("t1_J3501")) = False Then
                             全品売上額計(0) = reci("t1_J3501")
                         End If

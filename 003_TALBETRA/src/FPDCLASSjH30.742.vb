@@ -147,12 +147,15 @@ Partial Public Class FPDCLASSjH30
                     drjy = dbj.ExecuteSql2(SQLJY01)
                     ' A holds the six DIV rows side by side, ten values each, at index 10 × (row −
                     ' 1) + position, where positions 0 to 9 are J0001 and J0011 to J0019. For
-                    ' example, t3_J0014 goes to A(24). A null leaves its slot as Nothing.
+                    ' example, t3_J0014 goes to A(24). A null leaves its slot at its start value.
                     Dim A(60) As String                         '金额
+                    For Each k As Integer In {1, 2, 3, 4, 5, 8, 9, 11, 12, 13, 14, 15, 18, 19, 21, 22, 23, 24, 25, 28, 29, 31, 32, 33, 34, 35, 38, 39, 41, 42, 43, 44, 45, 48, 49, 51, 52, 53, 54, 55, 58, 59}
+                        A(k) = "0"
+                    Next
                     ' The inner join returns a row only when all six DIV rows 47 to 52 exist for
                     ' this year, prefecture and insurer. If any one is absent, no row comes back
-                    ' and every entry of A stays Nothing.
-                    If drjy.HasRows Then
+                    ' and every entry of A keeps its start value ("0" for the amounts).
+                    If drjy.HasRows AndAlso drjy.Read() Then
 
                         '１行目
                         If IsDBNull(drjy("t1_J0001")) = False Then

@@ -219,7 +219,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' Nothing is read when the detail query is empty, and every amount slot keeps
                     ' "0".
-                    If dc3.HasRows = True Then
+                    If dc3.HasRows = True AndAlso dc3.Read() Then
                         If IsDBNull(dc3("t1_J0001")) = False Then
                             データ(0) = dc3("t1_J0001")
                         End If
@@ -433,7 +433,7 @@ Partial Public Class FPDCLASSjH30
 
                     Dim データII(1) As String
                     データII(0) = "0"
-                    If dc3.HasRows = True Then
+                    If dc3.HasRows = True AndAlso dc3.Read() Then
                         If IsDBNull(dc3("t1_J0151")) = False Then
                             データII(0) = dc3("t1_J0151")
                         End If

@@ -120,7 +120,7 @@ Partial Public Class FPDCLASSjH30
                     ' and so does every amount element when the join returns no row. In the names
                     ' below, Jk is the code of group k and Jmk is column J001m of group k, so J21
                     ' is J0012 of group 1.
-                    If adoR2.HasRows Then
+                    If adoR2.HasRows AndAlso adoR2.Read() Then
                         '2013/05/13(S)
                         If Not IsDBNull(adoR2("t1_J0001")) Then arySet(0) = adoR2("t1_J0001")
                         If Not IsDBNull(adoR2("t1_J0011")) Then arySet(1) = adoR2("t1_J0011")

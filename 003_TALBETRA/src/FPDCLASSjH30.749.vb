@@ -116,7 +116,7 @@ Partial Public Class FPDCLASSjH30
                     For k0 As Integer = 0 To 59
                         If k0 Mod 10 <> 0 Then wa(k0) = "0"
                     Next
-                    If rs2.HasRows Then
+                    If rs2.HasRows AndAlso rs2.Read() Then
                         If Not (IsDBNull(rs2("t1_J0001"))) Then
                             wa(0) = rs2("t1_J0001")
                         End If

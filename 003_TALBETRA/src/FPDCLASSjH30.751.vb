@@ -134,8 +134,11 @@ Partial Public Class FPDCLASSjH30
                     ' (N-1)*10+9, with J0001 first and then J0011 to J0019 in ascending order. For
                     ' example, t4_J0013 lands at 33.
                     Dim kihonckarr(60) As String
-                    If objKIHONCK.HasRows Then								'読込データあり
-                        ' A DBNull column is skipped, which leaves its slot as Nothing rather than
+                    For Each k0 As Integer In {1, 2, 3, 4, 5, 8, 9, 11, 12, 13, 14, 15, 18, 19, 21, 22, 23, 24, 25, 28, 29, 31, 32, 33, 34, 35, 38, 39, 41, 42, 43, 44, 45, 48, 49, 51, 52, 53, 54, 55, 58, 59}
+                        kihonckarr(k0) = "0"
+                    Next
+                    If objKIHONCK.HasRows AndAlso objKIHONCK.Read() Then								'読込データあり
+                        ' A DBNull column is skipped, which leaves its slot at its start value rather than
                         ' an empty string.
                         If IsDBNull(objKIHONCK.Item("t1_J0001")) Then
 

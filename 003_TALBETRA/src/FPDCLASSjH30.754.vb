@@ -119,7 +119,10 @@ Partial Public Class FPDCLASSjH30
                     ' alias number t1..t6 and c is the column's position in J0001, J0011..J0019.
                     ' For example, vr(23) is t3.J0013.
                     Dim vr(60) As String
-                    If dsFPDdata2.HasRows() Then
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+                        vr(k) = "0"
+                    Next
+                    If dsFPDdata2.HasRows() AndAlso dsFPDdata2.Read() Then
                         If Not IsDBNull(dsFPDdata2("t1_J0001")) Then vr(0) = dsFPDdata2("t1_J0001") '療養費
                         If Not IsDBNull(dsFPDdata2("t1_J0011")) Then vr(1) = dsFPDdata2("t1_J0011") '往療料
                         If Not IsDBNull(dsFPDdata2("t1_J0012")) Then vr(2) = dsFPDdata2("t1_J0012") '施術報酬　金額
@@ -189,9 +192,10 @@ Partial Public Class FPDCLASSjH30
                     ' prefecture and insurer. If there is no row or the column is NULL, vd(0)
                     ' stays Nothing.
                     strSQL2 += " WHERE  t1.NENDO='" & u年度.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & dsFPDdata("tb1_TCD") & " AND t1.HCD=" & dsFPDdata("tb1_HCD")
+                    If dsFPDdata2 IsNot Nothing Then dsFPDdata2.Dispose()
                     dsFPDdata2 = dbj.ExecuteSql2(strSQL2)
                     Dim vd(1) As String
-                    If dsFPDdata2.HasRows() Then
+                    If dsFPDdata2.HasRows() AndAlso dsFPDdata2.Read() Then
                         If Not IsDBNull(dsFPDdata2("t1_J0151")) Then vd(0) = dsFPDdata2("t1_J0151") '総計　延件数　総数
                     End If
 

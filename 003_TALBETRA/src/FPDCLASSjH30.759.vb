@@ -126,10 +126,13 @@ Partial Public Class FPDCLASSjH30
 
                     ' Slots 0 to 59 are used, with slot = 10 × (alias number − 1) + column
                     ' position, where J0001 is position 0, J0011 is 1 and so on to J0019 at 9. For
-                    ' example, t3.J0013 lands in slot 23. A NULL column leaves its slot as
-                    ' Nothing.
+                    ' example, t3.J0013 lands in slot 23. A NULL column leaves its slot at its
+                    ' start value ("0" for the amounts).
                     Dim wRsCnt(60) As String
-                    If RS2.HasRows Then
+                    For Each k As Integer In {1, 2, 3, 4, 5, 8, 9, 11, 12, 13, 14, 15, 18, 19, 21, 22, 23, 24, 25, 28, 29, 31, 32, 33, 34, 35, 38, 39, 41, 42, 43, 44, 45, 48, 49, 51, 52, 53, 54, 55, 58, 59}
+                        wRsCnt(k) = "0"
+                    Next
+                    If RS2.HasRows AndAlso RS2.Read() Then
                         If Not IsDBNull(RS2("t1_J0001")) Then
                             wRsCnt(0) = CStr(RS2("t1_J0001"))
                         End If

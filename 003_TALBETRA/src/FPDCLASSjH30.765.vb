@@ -109,7 +109,7 @@ Partial Public Class FPDCLASSjH30
                     For k0 As Integer = 0 To 59
                         If k0 Mod 10 <> 0 Then YOTEI_Title(k0) = "0"
                     Next
-                    If Rs1.HasRows Then
+                    If Rs1.HasRows AndAlso Rs1.Read() Then
                         If IsDBNull(Rs1("t1_J0001")) <> True Then YOTEI_Title(0) = Rs1("t1_J0001")
                         If IsDBNull(Rs1("t1_J0011")) <> True Then YOTEI_Title(1) = Rs1("t1_J0011")
                         If IsDBNull(Rs1("t1_J0012")) <> True Then YOTEI_Title(2) = Rs1("t1_J0012")

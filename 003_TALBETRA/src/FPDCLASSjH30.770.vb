@@ -210,7 +210,7 @@ Partial Public Class FPDCLASSjH30
                         If k0 Mod 10 <> 0 Then JVal(k0) = "0"
                     Next
 
-                    If tebsuRrs2.HasRows Then
+                    If tebsuRrs2.HasRows AndAlso tebsuRrs2.Read() Then
                         If Not IsDBNull(tebsuRrs2("t1_J0001")) Then JVal(0) = tebsuRrs2("t1_J0001")
                         If Not IsDBNull(tebsuRrs2("t1_J0011")) Then JVal(1) = tebsuRrs2("t1_J0011")
                         If Not IsDBNull(tebsuRrs2("t1_J0012")) Then JVal(2) = tebsuRrs2("t1_J0012")
@@ -297,7 +297,7 @@ Partial Public Class FPDCLASSjH30
                     J0151(0) = "0"
                     ' Without a JISY09F22 row or with a NULL J0151, the value stays "0" for
                     ' this row.
-                    If tebsuRrs2.HasRows Then
+                    If tebsuRrs2.HasRows AndAlso tebsuRrs2.Read() Then
                         If Not IsDBNull(tebsuRrs2("t1_J0151")) Then J0151(0) = tebsuRrs2("t1_J0151")
                     End If
 

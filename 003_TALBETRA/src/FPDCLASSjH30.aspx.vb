@@ -138,7 +138,7 @@ Partial Public Class FPDCLASSjH30
                     For k As Integer = 0 To 8
                         cRU(k) = "0"
                     Next
-                    If ODR2.HasRows Then
+                    If ODR2.HasRows AndAlso ODR2.Read() Then
                         If Not (IsDBNull(ODR2("t1_J0161"))) Then
                             cRU(0) = ODR2("t1_J0161")
                         End If
@@ -211,7 +211,7 @@ Partial Public Class FPDCLASSjH30
                     For k As Integer = 0 To 8
                         cZI(k) = "0"
                     Next
-                    If ODR2.HasRows Then
+                    If ODR2.HasRows AndAlso ODR2.Read() Then
                         If Not (IsDBNull(ODR2("t1_J1311"))) Then
                             cZI(0) = ODR2("t1_J1311")
                         End If
