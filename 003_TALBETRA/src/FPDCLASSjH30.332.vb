@@ -153,9 +153,8 @@ Partial Public Class FPDCLASSjH30
                             DJOY060031_FLD(0) = rs2("t1_J1191")
                         End If
                     End If
-                    ' A Nothing here reaches Decimal.Parse for field 124, which throws and ends
-                    ' the export, so every exported year needs a non-null J1191.
-                    Dim wJ1191 As String = DJOY060031_FLD(0)
+                    ' A Nothing here is written as zero in field 124.
+                    Dim wJ1191 As String = If(DJOY060031_FLD(0), "0")
 
                     OUTCNT = OUTCNT + 1
                     ' ReDim Preserve can resize only the last dimension, which is why records run

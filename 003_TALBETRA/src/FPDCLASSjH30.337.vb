@@ -115,7 +115,7 @@ Partial Public Class FPDCLASSjH30
                             TOKKI_01(0) = ds1("t1_J2191")
                         End If
                     End If
-                    TOKKI_K_01 = TOKKI_01(0)
+                    TOKKI_K_01 = If(TOKKI_01(0), "0")
                     ds1.Dispose()
                     ds1 = Nothing
                     OUTCNT = OUTCNT + 1

@@ -131,6 +131,7 @@ Partial Public Class FPDCLASSjH30
                     ' Declared inside the loop so a record with no J1191 never inherits the
                     ' previous record's value.
                     Dim w_Mani(1) As String
+                    w_Mani(0) = "0"
                     If re1.HasRows = True Then
                         If re1.Read = True Then
                             If IsDBNull(re1("t1_J1191")) = False Then

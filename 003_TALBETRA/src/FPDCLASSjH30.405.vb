@@ -166,9 +166,15 @@ Partial Public Class FPDCLASSjH30
 
                     ' arrInp_1 holds the 15 supply values in slots 0 to 14, and arrInp_2 holds the
                     ' 9 summary values in slots 0 to 8. The last slot of each is never filled. A
-                    ' slot stays Nothing when no row came back or its column was DBNull.
+                    ' slot keeps its start value when no row came back or its column was DBNull.
                     Dim arrInp_1(15) As String
+                    For k As Integer = 0 To 14
+                        arrInp_1(k) = "0"
+                    Next
                     Dim arrInp_2(9) As String
+                    For k As Integer = 0 To 8
+                        arrInp_2(k) = "0"
+                    Next
 
                     '----　累積事業量　----
                     Dim gNENDO1 As Date = CType(rs("tb1_NENDO"), Date)

@@ -170,11 +170,13 @@ Partial Public Class FPDCLASSjH30
                     ' example, t3_J0013 lands at 18+3 = 21. The array is created empty for every
                     ' outer row, so no value carries over from the previous year or insurer.
                     Dim aryData(54) As String
+                    For Each k0 As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        aryData(k0) = "0"
+                    Next
 
                     ' Only the first row is read. If any of the six DIV rows is missing, the join
-                    ' returns nothing and every slot stays Nothing. The first Nothing amount
-                    ' passed to Decimal.Parse below then throws, so such a year fails the whole
-                    ' call instead of writing blank fields.
+                    ' returns nothing and every amount slot stays "0", so such a year is written
+                    ' with zero amounts.
                     If OdrData1.HasRows AndAlso OdrData1.Read() Then
                         If Not (IsDBNull(OdrData1("t1_J0001"))) Then
                             aryData(0) = OdrData1("t1_J0001")

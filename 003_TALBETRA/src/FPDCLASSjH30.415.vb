@@ -116,8 +116,11 @@ Partial Public Class FPDCLASSjH30
 
                     ' Slot index is (table number - 1) * 10 plus the column's position in J0001,
                     ' J0011 … J0019, counted from 0. Example: t3_J0014 lands in slot 2*10+4 = 24.
-                    ' Slot 60 is never filled. A NULL column leaves its slot Nothing.
+                    ' Slot 60 is never filled. A NULL column leaves its slot at its start value.
                     Dim WW_BUF(60) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+                        WW_BUF(k) = "0"
+                    Next
 
                     ' Only the first joined row is read; a second match for the same key would be
                     ' ignored.

@@ -95,8 +95,11 @@ Partial Public Class FPDCLASSjH30
                     dc2 = dbj.ExecuteSql2(SQL1)
                     '高額介護サービス費(高額医療合算介護サービス費を除く)支給額等  上１ケタ 上７ケタ
                     Dim a0j(9) As String
+                    For k As Integer = 1 To 8
+                        a0j(k) = "0"
+                    Next
                     ' Only the first matching row is read. With no row or a null column, the slot
-                    ' stays Nothing, and Decimal.Parse then fails, which aborts the whole run.
+                    ' keeps its start value "0", and the amount is written as zero.
                     If dc2.HasRows Then
                         dc2.Read()
                         If IsDBNull(dc2("t1_J1501")) = False Then

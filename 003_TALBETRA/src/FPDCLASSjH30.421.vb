@@ -178,6 +178,9 @@ Partial Public Class FPDCLASSjH30
                     ' column order: J0001, J0011 to J0015, J0017 to J0019. Division n, column k
                     ' sits at (n-1)*9+k; for example t3 J0013 is 2*9+3 = 21.
                     Dim CMA(54) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        CMA(k) = "0"
+                    Next
 
                     If dr2.HasRows Then
                         ' Only the first row is used; any further rows for the same key are

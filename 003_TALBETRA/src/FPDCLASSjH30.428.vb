@@ -77,6 +77,9 @@ Partial Public Class FPDCLASSjH30
                     ' ten consecutive slots: J0001 first, then J0011 to J0019. Division n starts
                     ' at slot (n-1)*10, so division 4 starts at 30.
                     Dim values(60) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+                        values(k) = "0"
+                    Next
                     If detailReader.HasRows Then
                         ' Only the first detail row is read. Any further matching rows are
                         ' ignored.

@@ -234,9 +234,12 @@ Partial Public Class FPDCLASSjH30
                     ' Only indices 0–14 are filled; 15 stays Nothing. The array is new on each
                     ' pass, so values from the previous record cannot carry over.
                     Dim j0161(15) As String
+                    For k As Integer = 0 To 14
+                        j0161(k) = "0"
+                    Next
 
                     ' Only the first row is read. When no row comes back, or a column is NULL,
-                    ' that element stays Nothing.
+                    ' that element keeps its start value "0".
                     If dbREAD02.HasRows = True AndAlso dbREAD02.Read() Then
 
                         If Not IsDBNull(dbREAD02("t1_J0161")) Then
@@ -323,8 +326,11 @@ Partial Public Class FPDCLASSjH30
                     ' Indices 0–8 are used and 9 stays Nothing; a fresh array is made for each
                     ' record.
                     Dim j2311(9) As String
+                    For k As Integer = 0 To 8
+                        j2311(k) = "0"
+                    Next
 
-                    ' As above, no row or a NULL column leaves the element Nothing.
+                    ' As above, no row or a NULL column leaves the element at "0".
                     If dbREAD02.HasRows = True AndAlso dbREAD02.Read() Then
 
                         If Not IsDBNull(dbREAD02("t1_J2311")) Then

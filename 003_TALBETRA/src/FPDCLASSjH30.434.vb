@@ -162,6 +162,9 @@ Partial Public Class FPDCLASSjH30
                     ' position. Sets count from 0 for t1, and positions follow the order J0001,
                     ' J0011 to J0015, J0017 to J0019. For example t3_J0013 lands at 2*9 + 3 = 21.
                     Dim aryJ(54) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        aryJ(k) = "0"
+                    Next
                     If WW_DR2.HasRows = True Then
                         ' Only the first row is read; any further rows with the same keys and DIVs
                         ' are ignored.

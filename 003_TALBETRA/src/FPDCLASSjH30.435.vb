@@ -175,6 +175,9 @@ Partial Public Class FPDCLASSjH30
                     ' in the order J0001, J0011 to J0015, J0017 to J0019. For example t3_J0013
                     ' lands in 2 * 9 + 3 = 21.
                     Dim jho(54) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        jho(k) = "0"
+                    Next
 
                     ' Only the first joined row is read, and any further rows for the same key are
                     ' ignored. With no row, every jho slot keeps its default Nothing.

@@ -201,6 +201,9 @@ Partial Public Class FPDCLASSjH30
                 Dim J0019_05 As String
                 Dim J0019_06 As String
                 Dim J(60) As String
+                For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+                    J(k) = "0"
+                Next
 
                 If tb1_B.HasRows AndAlso tb1_B.Read Then
                     If Not IsDBNull(tb1_B("t1_J0001")) Then

@@ -60,6 +60,9 @@ Partial Public Class FPDCLASSjH30
                     jDAT = CType(dbj.ExecuteSql2(wSQL), OdbcDataReader)
 
                     Dim wS_J(60) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+                        wS_J(k) = "0"
+                    Next
 
                     If jDAT.HasRows = True AndAlso jDAT.Read() Then
                         '主な歯科疾患の治療が必要なもの(2)

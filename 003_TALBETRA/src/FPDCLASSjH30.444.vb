@@ -132,6 +132,9 @@ Partial Public Class FPDCLASSjH30
 
                     ' Fresh per row like ArrayJ0161, and slots 0 to 8 are used.
                     Dim ArrayJ2501(9) As String
+                    For k As Integer = 0 To 8
+                        ArrayJ2501(k) = "0"
+                    Next
 
                     If drXX2.HasRows Then
                         drXX2.Read()

@@ -145,8 +145,11 @@ Partial Public Class FPDCLASSjH30
                     ' w(9*(k-1)) through w(9*(k-1)+8), in the order J0001, J0011..J0015, J0017,
                     ' J0018, J0019. For example, t3_J0013 is w(9*2+3) = w(21).
                     Dim w(54) As String
+                    For Each k0 As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        w(k0) = "0"
+                    Next
                     ' Only the first joined row is read. When the join returns no row, or a column
-                    ' is NULL, the matching w entries stay Nothing.
+                    ' is NULL, the matching w entries keep their start value.
                     If rs1.HasRows AndAlso rs1.Read() Then
                         If Not IsDBNull(rs1("t1_J0001")) Then
                             w(0) = rs1("t1_J0001")

@@ -279,6 +279,9 @@ Partial Public Class FPDCLASSjH30
                     ' index × 9 + column position. For example, J0013 of the third section lands
                     ' at 2 × 9 + 3 = 21. The array holds 0 to 54, and slot 54 is never written.
                     Dim t(54) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        t(k) = "0"
+                    Next
 
                     ' The six-way join is an inner join, so if any one sub-section row for this
                     ' year, prefecture and insurer is absent, no row comes back and every slot

@@ -173,9 +173,12 @@ Partial Public Class FPDCLASSjH30
                     ' is at position 0 and J0011 to J0019 are at positions 1 to 9. For example,
                     ' t3_J0014 lands in slot 20 + 4 = 24. Slot 60 is never written.
                     Dim J0001(60) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+                        J0001(k) = "0"
+                    Next
 
                     ' Only the first matching row is read and any further rows are ignored. A null
-                    ' column leaves its slot as Nothing.
+                    ' column leaves its slot at its start value ("0" for the amounts).
                     If (odrJISY2.HasRows) Then
                         odrJISY2.Read()
                         If Not (IsDBNull(odrJISY2("t1_J0001"))) Then

@@ -120,6 +120,9 @@ Partial Public Class FPDCLASSjH30
                     ' Indexes 1–8 hold J2501–J2506, J2508 and J2509 in that order; J2507 is not
                     ' read.
                     Dim JFh(9) As String
+                    For k As Integer = 1 To 8
+                        JFh(k) = "0"
+                    Next
                     If (rsft.HasRows) AndAlso rsft.Read() Then
                         If Not IsDBNull(rsft("t1_J2501")) Then
                             JFh(1) = rsft("t1_J2501")

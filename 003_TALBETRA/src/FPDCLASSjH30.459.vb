@@ -115,14 +115,17 @@ Partial Public Class FPDCLASSjH30
                     ' (breakdown − 1) + column position, with columns in the order J0001, J0011 to
                     ' J0015, J0017 to J0019. For example, t4_J0013 lands in 9 × 3 + 3 = 30.
                     Dim _w_DATA(54) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        _w_DATA(k) = "0"
+                    Next
 
                     ' The six detail rows are inner-joined. If any of DIV 32 to 37 is absent for
-                    ' this year and insurer, no row comes back and every slot stays Nothing. Only
+                    ' this year and insurer, no row comes back and every slot keeps its start value
+                    ' ("0" for the amounts). Only
                     ' the first joined row is read.
                     If jrs2.HasRows = True AndAlso jrs2.Read() = True Then
-                        ' A NULL column leaves its slot Nothing rather than zero. For the unscaled
-                        ' amounts that Nothing reaches Decimal.Parse below, which throws and ends
-                        ' the whole run through the Catch.
+                        ' A NULL column leaves its slot at its start value, so an unscaled amount
+                        ' is written as zero.
                         If IsDBNull(jrs2("t1_J0001")) = False Then
                             _w_DATA( 0) = jrs2("t1_J0001")
                         End If

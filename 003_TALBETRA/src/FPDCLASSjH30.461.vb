@@ -96,8 +96,11 @@ Partial Public Class FPDCLASSjH30
                     rs1 = dbj.ExecuteSql2(SQL1)
 
                     ' Slots 0 to 6 are used and slot 7 is never filled. A NULL column leaves
-                    ' its slot Nothing.
+                    ' its slot at "0".
                     Dim tmp(7) As String
+                    For k As Integer = 0 To 6
+                        tmp(k) = "0"
+                    Next
                     If rs1.Read Then
                         '退職給与金分
                         If Not IsDBNull(rs1("t1_J3501")) Then

@@ -110,6 +110,9 @@ Partial Public Class FPDCLASSjH30
                     ' Index = 10 × (category − 1) + column. J0001 sits at column 0 and J0011 to
                     ' J0019 at columns 1 to 9. Example: t4_J0015 (DIV 12) lands at 30 + 5 = 35.
                     Dim wtblval(60) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+                        wtblval(k) = "0"
+                    Next
 
                     ' Only the first joined row is read. Because the six-way join is an inner
                     ' join, a year, prefecture and insurer that lacks any one of DIV 9 to 14

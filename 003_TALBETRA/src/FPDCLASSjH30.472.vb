@@ -88,6 +88,9 @@ Partial Public Class FPDCLASSjH30
                     ' Slots 1 to 8 hold J2501 to J2506, J2508 and J2509 in that order. Slots 0 and
                     ' 9 are never set.
                     Dim myArray(9) As String
+                    For k As Integer = 1 To 8
+                        myArray(k) = "0"
+                    Next
                     ' Only the first summary row for the year, prefecture and insurer is used.
                     If objReader4.HasRows AndAlso objReader4.Read() Then
                         If IsDBNull(objReader4("t1_J2501")) = False Then

@@ -137,6 +137,9 @@ Partial Public Class FPDCLASSjH30
 
                     'Nothingがくる場合があったため
                     Dim pItemList(54) As String
+                    For Each k0 As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        pItemList(k0) = "0"
+                    Next
 
                     ' Only the first row of the join is read. With the DIV filters and key
                     ' equality there is normally one row per year, prefecture and insurer.

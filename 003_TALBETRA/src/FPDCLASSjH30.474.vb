@@ -103,6 +103,9 @@ Partial Public Class FPDCLASSjH30
                     ' insurer therefore never carry into a record whose category query returns
                     ' nothing. With upper bound 54 there are 55 slots, of which 0 to 53 are used.
                     Dim tmp地域密着型通所介護(54) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        tmp地域密着型通所介護(k) = "0"
+                    Next
                     ' Slot index is category × 9 + column position. Category runs 0 for t1 to 5
                     ' for t6. Column position runs 0 for J0001 to 8 for J0019. For example,
                     ' t4_J0013 goes to 3 × 9 + 3 = 30.

@@ -102,8 +102,11 @@ Partial Public Class FPDCLASSjH30
                     rs3 = dbj.ExecuteSql2(w_sql3)
 
                     ' Eight slots, but only 0 to 6 are filled. When there is no detail row, every
-                    ' entry stays Nothing.
+                    ' entry keeps its start value.
                     Dim df(7) As String 'FDファイル用
+                    For k As Integer = 0 To 6
+                        df(k) = "0"
+                    Next
                     If rs3.HasRows Then
 
                         ' Only the first detail row for the year, prefecture and insurer is used.

@@ -200,9 +200,12 @@ Partial Public Class FPDCLASSjH30
 
                     ' Set k (t1 = 0 … t6 = 5) occupies indexes 9*k to 9*k+8, in the select order
                     ' J0001, J0011, J0012, J0013, J0014, J0015, J0017, J0018, J0019. Example:
-                    ' t3_J0013 lands at 9*2+3 = 21. Entries stay Nothing when the sub-query
-                    ' returns no row or the field is null.
+                    ' t3_J0013 lands at 9*2+3 = 21. Entries keep their start values ("0" for the
+                    ' amounts) when the sub-query returns no row or the field is null.
                     Dim strBufArray(54) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        strBufArray(k) = "0"
+                    Next
 
                     If Rno_READER.HasRows = True Then
 

@@ -184,9 +184,12 @@ Partial Public Class FPDCLASSjH30
                     ' tN, column k lands at (N-1)*9+k. For example, t3_J0014 goes to 2*9+4 = 22.
                     ' Slot 54 is never filled.
                     Dim データSV(0 To 54) As String
+                    For Each k0 As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        データSV(k0) = "0"
+                    Next
                     ' Only the first joined row is used. If any of the six division rows is
-                    ' missing, or a column is NULL, the slot stays Nothing. Decimal.Parse then
-                    ' throws below, and the Catch aborts the whole run.
+                    ' missing, or a column is NULL, an amount slot stays "0" and is written as
+                    ' zero.
                     If rs2.Read() Then
                         If Not IsDBNull(rs2("t1_J0001")) Then データSV(0) = CType(rs2("t1_J0001"), String)
                         If Not IsDBNull(rs2("t1_J0011")) Then データSV(1) = CType(rs2("t1_J0011"), String)

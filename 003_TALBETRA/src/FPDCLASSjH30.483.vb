@@ -123,10 +123,12 @@ Partial Public Class FPDCLASSjH30
                     ' fills ten slots starting at 10*(k-1): J0001 at +0 and J0011 to J0019 at +1
                     ' to +9. For example, t3_J0015 lands in slot 20+5=25.
                     Dim U_01(60) As String
+                    For Each k0 As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+                        U_01(k0) = "0"
+                    Next
 
-                    ' When the join returns no row, or a column is DBNull, the matching slots stay
-                    ' Nothing. Decimal.Parse of a Nothing amount below then throws, and the export
-                    ' stops through the Catch block.
+                    ' When the join returns no row, or a column is DBNull, the matching amount
+                    ' slots stay "0" and are written as zero.
                     If DataReader_2.HasRows = True Then
 
                         ' Only the first joined row is used. If any detail DIV appears more than

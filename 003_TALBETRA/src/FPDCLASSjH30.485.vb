@@ -118,9 +118,11 @@ Partial Public Class FPDCLASSjH30
                     OdbcDr2 = CType(dbj.ExecuteSql2(buf2), System.Data.Odbc.OdbcDataReader)
                     ' Only indexes 0 to 14 are filled; the last slot of the array stays unused.
                     Dim j0161(15) As String
-                    ' When no row comes back, or a column is NULL, that entry stays Nothing.
-                    ' Decimal.Parse further down then throws, which ends the whole run through the
-                    ' Catch, so every one of these values must be present.
+                    For k As Integer = 0 To 14
+                        j0161(k) = "0"
+                    Next
+                    ' When no row comes back, or a column is NULL, that entry stays "0" and is
+                    ' written as zero.
                     If OdbcDr2.Read Then
                         If Not IsDBNull(OdbcDr2.Item("t1_J0161")) Then j0161(0) = OdbcDr2.Item("t1_J0161")
                         If Not IsDBNull(OdbcDr2.Item("t2_J0161")) Then j0161(1) = OdbcDr2.Item("t2_J0161")

@@ -138,10 +138,13 @@ Partial Public Class FPDCLASSjH30
 
                     ' Detail row r (0 for DIV 39 to 5 for DIV 44) fills arr(9*r) to arr(9*r + 8)
                     ' in the select order J0001, J0011 to J0015, J0017 to J0019. A null column
-                    ' leaves its slot Nothing.
+                    ' leaves its slot at its start value ("0" for the amounts).
                     Dim arr(54) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        arr(k) = "0"
+                    Next
                     ' Only the first joined row is read. When no row is found, every detail slot
-                    ' stays Nothing and the record is still appended below.
+                    ' keeps its start value and the record is still appended below.
                     If (objJDR.HasRows) Then
                         objJDR.Read()
                         If Not IsDBNull(objJDR("t1_J0001")) Then

@@ -97,9 +97,12 @@ Partial Public Class FPDCLASSjH30
                     ' SQL実行 
                     SQLcmd2 = Me.dbj.ExecuteSql2(WW_KEISAN)
 
-                    ' An entry stays Nothing when the detail query returns no row or the column is
+                    ' An entry keeps its start value when the detail query returns no row or the column is
                     ' NULL.
                     Dim WkCol(7) As String
+                    For k As Integer = 0 To 6
+                        WkCol(k) = "0"
+                    Next
 
                     If SQLcmd2.HasRows = True AndAlso SQLcmd2.Read() Then
                         If IsDBNull(SQLcmd2("t1_J3501")) = False Then

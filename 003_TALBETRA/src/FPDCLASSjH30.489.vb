@@ -95,6 +95,9 @@ Partial Public Class FPDCLASSjH30
                     ' starts at 9*(k-1); t4, for example, starts at 27. A NULL column leaves its
                     ' slot Nothing.
                     Dim iArray(54) As String
+                    For Each k0 As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        iArray(k0) = "0"
+                    Next
                     ' Only the first joined row is used; any further rows are ignored.
                     If ibuf2.HasRows AndAlso ibuf2.Read Then
 

@@ -102,9 +102,12 @@ Partial Public Class FPDCLASSjH30
                 While OdbcReader.Read
 
                     ' A new array is created for every outer record. A subtotal column that is
-                    ' NULL, or a subtotal row that is absent, leaves its slot Nothing instead of
+                    ' NULL, or a subtotal row that is absent, leaves its slot at its start value instead of
                     ' keeping the previous record's value. Slot 60 is never filled.
                     Dim myWareki(60) As String
+                    For Each k0 As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+                        myWareki(k0) = "0"
+                    Next
 
                     SelectCommandText2 = ""
                     ' Every alias contributes the same ten columns in the same order, J0001 then

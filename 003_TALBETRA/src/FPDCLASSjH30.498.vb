@@ -136,10 +136,12 @@ Partial Public Class FPDCLASSjH30
                     ' 1 to 9. For example, t4_J0013 goes to DBV(33). The array is declared inside
                     ' the loop, so no value carries over from the previous insurer-year.
                     Dim DBV(60) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+                        DBV(k) = "0"
+                    Next
 
                     ' If this query returns no row, or one of its columns is NULL, the matching
-                    ' DBV entry stays Nothing. The formatting below then hands Nothing to
-                    ' Decimal.Parse, which throws, and the run ends through the Catch. Only the
+                    ' DBV amount entry stays "0" and is written as zero. Only the
                     ' first row is read. Any further rows for the same key are ignored.
                     If DRChk1.HasRows AndAlso DRChk1.Read() Then
 

@@ -111,8 +111,11 @@ Partial Public Class FPDCLASSjH30
                     depwsdr = dbj.ExecuteSql2(WW_Array)
 
                     ' J001(54) gives 55 slots, 0 to 54, and the reads below fill 0 to 53. A slot
-                    ' stays Nothing when the join returns no row or the column is NULL.
+                    ' keeps its start value when the join returns no row or the column is NULL.
                     Dim J001(54) As String
+                    For Each k0 As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        J001(k0) = "0"
+                    Next
 
                     ' Only the first joined row is used, even if several come back.
                     If depwsdr.HasRows AndAlso depwsdr.Read() Then

@@ -114,11 +114,13 @@ Partial Public Class FPDCLASSjH30
                     ' J0014, J0015, J0017, J0018, J0019. For example, t4_J0013 lands at 3*9+3 =
                     ' 30. Slot 54 is never filled.
                     Dim vFDW(54) As String
-                    ' Only the first joined row is read. If no row comes back, every slot stays
-                    ' Nothing.
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        vFDW(k) = "0"
+                    Next
+                    ' Only the first joined row is read. If no row comes back, every slot keeps
+                    ' its start value ("0" for the amounts).
                     If reader1.HasRows AndAlso reader1.Read() Then
-                        ' A NULL column leaves its slot as Nothing. Decimal.Parse further down
-                        ' throws on Nothing, and the wrapped exception ends the whole run.
+                        ' A NULL column leaves its slot at its start value, written as zero.
                         If Not IsDBNull(reader1.Item("t1_J0001")) Then
                             vFDW(0) = reader1.Item("t1_J0001")
                         End If

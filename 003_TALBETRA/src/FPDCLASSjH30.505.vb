@@ -81,6 +81,9 @@ Partial Public Class FPDCLASSjH30
                     OcmL = dbj.ExecuteSql2(WRKSQL)
 
                     Dim wk(7) As String
+                    For k As Integer = 0 To 6
+                        wk(k) = "0"
+                    Next
 
                     If OcmL.HasRows AndAlso OcmL.Read() Then
                         If Not IsDBNull(OcmL("t1_J4501")) Then wk(0) = OcmL("t1_J4501")

@@ -202,8 +202,11 @@ Partial Public Class FPDCLASSjH30
                     ' lands in wD(24). The letter variables below only regroup these slots by
                     ' column.
                     Dim wD(60) As String
-                    ' Only the first joined row is used. If there are no details, the slots stay
-                    ' Nothing rather than causing the outer record to be skipped.
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+                        wD(k) = "0"
+                    Next
+                    ' Only the first joined row is used. If there are no details, the slots keep
+                    ' their start values rather than causing the outer record to be skipped.
                     If myReader2.HasRows AndAlso myReader2.Read() Then
                         If Not (IsDBNull(myReader2("t1_J0001"))) Then
                             wD(0) = myReader2("t1_J0001")

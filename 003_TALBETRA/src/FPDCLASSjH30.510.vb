@@ -178,6 +178,9 @@ Partial Public Class FPDCLASSjH30
                     ' 24) * 10 + column position, with J0001 at 0 and J0011 to J0019 at 1 to 9.
                     ' Example: t3 (DIV 26) J0014 lands in slot 24.
                     Dim MapDIM(60) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+                        MapDIM(k) = "0"
+                    Next
 
 
                     If rsdj2.HasRows Then

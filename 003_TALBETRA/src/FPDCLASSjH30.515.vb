@@ -116,6 +116,9 @@ Partial Public Class FPDCLASSjH30
                     ' to J0019. Category k at column position p (0-based) lands at 9*(k-1)+p. For
                     ' example, t3_J0013 goes to 9*2+3 = 21.
                     Dim ARY(54) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        ARY(k) = "0"
+                    Next
 
                     If SUBDR.HasRows Then
 

@@ -207,6 +207,9 @@ Partial Public Class FPDCLASSjH30
                     ' 1) * 10 + column position, where J0001 counts as 0 and J0011 to J0019 count
                     ' as 1 to 9. For example, t3_J0014 lands in 2 * 10 + 4 = 24.
                     Dim strj(60) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+                        strj(k) = "0"
+                    Next
 
                     ' Only the first joined row is used.
                     If joy7_myconn_S.HasRows AndAlso joy7_myconn_S.Read() Then

@@ -213,6 +213,9 @@ Partial Public Class FPDCLASSjH30
                     ' 59 are filled. It is created inside the loop, so it starts fresh for every
                     ' outer row and no value carries over from the previous insurer.
                     Dim MOTO(60) As String
+                    For Each k0 As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+                        MOTO(k0) = "0"
+                    Next
 
                     ' If the joined query returns nothing, the field writes below still run with
                     ' every MOTO entry Nothing.

@@ -93,6 +93,9 @@ Partial Public Class FPDCLASSjH30
                     RS2 = dbj.ExecuteSql2(WHERE_Renamed)
 
                     Dim dbFields(8) As String
+                    For k As Integer = 0 To 7
+                        dbFields(k) = "0"
+                    Next
 
                     If RS2.HasRows = True AndAlso RS2.Read() Then
                         If Not IsDBNull(RS2("t1_J2501")) Then

@@ -179,6 +179,9 @@ Partial Public Class FPDCLASSjH30
                     ' J0014, J0015, J0017, J0018, J0019. For example, section 3's J0013 lands at
                     ' index 21. Index 54 is never filled.
                     Dim ichi(54) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        ichi(k) = "0"
+                    Next
 
                     If rs2.HasRows Then
                         ' Only the first joined row is read. Duplicate rows for a key would

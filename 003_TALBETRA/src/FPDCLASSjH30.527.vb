@@ -110,6 +110,9 @@ Partial Public Class FPDCLASSjH30
 
                     '   項目初期化
                     Dim buf(54) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        buf(k) = "0"
+                    Next
 
                     ' buf holds the six related rows back to back, nine values per row in the
                     ' SELECT order J0001, J0011..J0015, J0017..J0019. Row k starts at 9*(k-1); for

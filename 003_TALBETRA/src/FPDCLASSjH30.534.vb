@@ -109,9 +109,12 @@ Partial Public Class FPDCLASSjH30
                     odbc_reader2 = dbj.ExecuteSql2(vntWK)
 
 
-                    ' Eleven slots are allocated but only 0 to 9 are filled. A slot stays Nothing
+                    ' Eleven slots are allocated but only 0 to 9 are filled. A slot keeps its start value
                     ' when no summary row is found or the column is null.
                     Dim WK0(10) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9}
+                        WK0(k) = "0"
+                    Next
                     '取得出来たか？
                     If odbc_reader2.HasRows AndAlso odbc_reader2.Read() Then
                         If Not IsDBNull(odbc_reader2("t1_J0001")) Then
@@ -164,6 +167,9 @@ Partial Public Class FPDCLASSjH30
                     ' J1507 is not selected, so J1508 and J1509 shift down to slots 6 and 7. Slot
                     ' 8 is never filled.
                     Dim WK1(8) As String
+                    For k As Integer = 0 To 7
+                        WK1(k) = "0"
+                    Next
                     '取得出来たか？
                     If odbc_reader2.HasRows AndAlso odbc_reader2.Read() Then
                         If Not IsDBNull(odbc_reader2("t1_J1501")) Then

@@ -97,6 +97,9 @@ Partial Public Class FPDCLASSjH30
                     ' (sub-item - 1) * 9 + column position, with J0001, J0011 to J0015 and J0017
                     ' to J0019 in that order. For example, t3_J0013 is 2 * 9 + 3 = 21.
                     Dim jisyaKmk(54) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        jisyaKmk(k) = "0"
+                    Next
                     ' Only the first row is read. The join keys together with the six DIV values
                     ' are expected to pick out one combination.
                     If jisyaTable2.HasRows Then

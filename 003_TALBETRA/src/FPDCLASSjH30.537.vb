@@ -78,10 +78,16 @@ Partial Public Class FPDCLASSjH30
 
                 While wRs1.Read()
 
-                    ' These arrays are declared inside the loop, so every row starts with empty
-                    ' slots and values from the previous insurer never carry over.
+                    ' These arrays are declared inside the loop, so every row starts with the
+                    ' amount slots at "0" and values from the previous insurer never carry over.
                     Dim Y1Datas(9) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8}
+                        Y1Datas(k) = "0"
+                    Next
                     Dim Y2Datas(7) As String
+                    For k As Integer = 0 To 6
+                        Y2Datas(k) = "0"
+                    Next
                     Dim wNENDO As Date
 
                     ' The year is read as a Date so that the companion queries can match it in

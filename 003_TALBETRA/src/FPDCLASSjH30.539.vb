@@ -79,10 +79,16 @@ Partial Public Class FPDCLASSjH30
             If rs.HasRows = True Then
                 While rs.Read()
                     ' These arrays are created again on each pass, so values from the previous row
-                    ' never carry over. A slot stays Nothing when no companion row is found or its
+                    ' never carry over. A slot keeps its start value when no companion row is found or its
                     ' column is NULL.
                     Dim チェック(9) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8}
+                        チェック(k) = "0"
+                    Next
                     Dim ﾁｪｯｸ(7) As String
+                    For k As Integer = 0 To 6
+                        ﾁｪｯｸ(k) = "0"
+                    Next
                     Dim gNEN As Date = rs("tb1_NENDO")
                     SQLJS2 = ""
                     SQLJS2 = SQLJS2 & "SELECT t1.J0001 As t1_J0001,t1.J0011 As t1_J0011,t1.J0012 As t1_J0012,t1.J0013 As t1_J0013,t1.J0014 As t1_J0014,t1.J0015 As t1_J0015,t1.J0017 As t1_J0017,t1.J0018 As t1_J0018,t1.J0019 As t1_J0019"

@@ -104,10 +104,13 @@ Partial Public Class FPDCLASSjH30
                     ' values never carry over from the previous insurer. Slots 0 to 59 are used;
                     ' slot 60 is never filled.
                     Dim イチバンゴウ(60) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+                        イチバンゴウ(k) = "0"
+                    Next
                     ' Only the first row of the join is read. All six category rows (DIV 11 to 16)
                     ' must exist for the header's NENDO, TCD and HCD. If any is missing, the inner
-                    ' join returns nothing and every slot stays Nothing. Duplicate category rows
-                    ' multiply the join, and only one combination is used.
+                    ' join returns nothing and every slot keeps its start value. Duplicate category
+                    ' rows multiply the join, and only one combination is used.
                     If RT.HasRows AndAlso RT.Read Then
                         ' Slot layout: category n (t1 to t6) takes slots (n-1)*10 to (n-1)*10+9.
                         ' The first slot holds its J0001 code and the next nine hold J0011 to

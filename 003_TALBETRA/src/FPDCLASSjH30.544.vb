@@ -105,8 +105,11 @@ Partial Public Class FPDCLASSjH30
                     odbr2 = dbj.ExecuteSql2(sqlstro)
 
                     Dim tb1_DATA(10) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9}
+                        tb1_DATA(k) = "0"
+                    Next
                     ' Only the first matching row is used. When nothing matches, every entry in
-                    ' tb1_DATA stays Nothing.
+                    ' tb1_DATA keeps its start value ("0" for the amounts).
                     If odbr2.HasRows AndAlso odbr2.Read() Then
                         If Not IsDBNull(odbr2("t1_J0001")) Then tb1_DATA(0) = odbr2("t1_J0001")
                         If Not IsDBNull(odbr2("t1_J0011")) Then tb1_DATA(1) = odbr2("t1_J0011")
@@ -129,6 +132,9 @@ Partial Public Class FPDCLASSjH30
                     odbr2 = dbj.ExecuteSql2(sqlstro)
                     'XXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXX 
                     Dim tb2_DATA(8) As String
+                    For k As Integer = 0 To 7
+                        tb2_DATA(k) = "0"
+                    Next
                     ' As above, only the first row is used. This query has no DIV condition.
                     If odbr2.HasRows AndAlso odbr2.Read() Then
                         If Not IsDBNull(odbr2("t1_J2501")) Then tb2_DATA(0) = odbr2("t1_J2501")

@@ -63,8 +63,11 @@ Partial Public Class FPDCLASSjH30
                     sdr2 = dbj.ExecuteSql2(strSQL2)
                     ' Ten slots are declared; indices 0..8 are used.
                     Dim arr21C(9) As String
-                    ' Only the first matching row is used. Without a row, every slot stays
-                    ' Nothing.
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8}
+                        arr21C(k) = "0"
+                    Next
+                    ' Only the first matching row is used. Without a row, every slot keeps its
+                    ' start value ("0" for the amounts).
                     If sdr2.HasRows AndAlso sdr2.Read() Then
                         If Not IsDBNull(sdr2("t1_J0001")) Then
                             arr21C(0) = CStr(sdr2("t1_J0001"))

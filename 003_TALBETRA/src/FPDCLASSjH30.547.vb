@@ -67,6 +67,9 @@ Partial Public Class FPDCLASSjH30
                 Rs2 = dbj.ExecuteSql2(SQL2)
 
                 Dim strs(54) As String
+                For Each k As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                    strs(k) = "0"
+                Next
 
                 If Rs2.HasRows AndAlso Rs2.Read Then
                     If Not IsDBNull(Rs2("t1_J0001")) Then strs(0) = Rs2("t1_J0001")

@@ -88,6 +88,9 @@ Partial Public Class FPDCLASSjH30
                     dbReader02 = dbj.ExecuteSql2(strSQLb)
 
                     Dim wOUTDS26(10) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9}
+                        wOUTDS26(k) = "0"
+                    Next
 
                     If dbReader02.HasRows = True Then
 
@@ -147,6 +150,9 @@ Partial Public Class FPDCLASSjH30
                     dbReader02 = dbj.ExecuteSql2(strSQLb)
 
                     Dim wOUTDS27(8) As String
+                    For k As Integer = 0 To 7
+                        wOUTDS27(k) = "0"
+                    Next
 
                     If dbReader02.HasRows = True Then
 

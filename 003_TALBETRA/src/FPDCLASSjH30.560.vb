@@ -110,6 +110,9 @@ Partial Public Class FPDCLASSjH30
                     ' J0011 to J0019. For example, t4_J0017 goes to slot 37. Slot 60 is never
                     ' filled.
                     Dim vntCVS_DATA(60) As String 'CSV編集用
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+                        vntCVS_DATA(k) = "0"
+                    Next
                     ' Only the first joined row is read. If any DIV is duplicated for one key, the
                     ' join yields several rows and all but the first are ignored.
                     If rn1.HasRows = True AndAlso rn1.Read = True Then

@@ -162,6 +162,9 @@ Partial Public Class FPDCLASSjH30
                     fani1 = dbj.ExecuteSql2(strSQL1)
 
                     Dim WH(60) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+                        WH(k) = "0"
+                    Next
 
                     If fani1.HasRows = True Then
 

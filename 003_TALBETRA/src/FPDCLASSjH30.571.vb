@@ -69,9 +69,11 @@ Partial Public Class FPDCLASSjH30
                     tb1_1 = dbj.ExecuteSql2(W_SQL)        'SQLの実行
 
                     ' rec1 holds eleven slots but only 0 to 9 are filled. A missing row or null
-                    ' leaves a slot as Nothing, and Decimal.Parse then throws, so every amount
-                    ' must be present.
+                    ' leaves an amount slot at "0", which is written as zero.
                     Dim rec1(10) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9}
+                        rec1(k) = "0"
+                    Next
                     If tb1_1.HasRows AndAlso tb1_1.Read Then
                         If IsDBNull(tb1_1("t1_J0001")) = False Then rec1(0) = tb1_1("t1_J0001")
                         If IsDBNull(tb1_1("t1_J0011")) = False Then rec1(1) = tb1_1("t1_J0011")
@@ -97,6 +99,9 @@ Partial Public Class FPDCLASSjH30
                     tb1_1 = dbj.ExecuteSql2(W_SQL)        'SQLの実行
 
                     Dim rec2(8) As String
+                    For k As Integer = 0 To 7
+                        rec2(k) = "0"
+                    Next
                     If tb1_1.HasRows AndAlso tb1_1.Read Then
                         If IsDBNull(tb1_1("t1_J1501")) = False Then rec2(0) = tb1_1("t1_J1501")
                         If IsDBNull(tb1_1("t1_J1502")) = False Then rec2(1) = tb1_1("t1_J1502")

@@ -169,9 +169,12 @@ Partial Public Class FPDCLASSjH30
                     ' position, where J0001 is position 0 and J0011 to J0019 are positions 1 to 9.
                     ' For example, t4_J0015 goes to 30 + 5 = 35.
                     Dim myWork(60) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+                        myWork(k) = "0"
+                    Next
 
                     ' When the join finds no row, this block is skipped and the formatting below
-                    ' runs on empty slots.
+                    ' runs on the start values.
                     If rsTmp2.HasRows = True Then
                         ' Only the first joined row is read. If a key and DIV pair were
                         ' duplicated, the join would repeat rows and the extra rows would be

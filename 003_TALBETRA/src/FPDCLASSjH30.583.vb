@@ -132,6 +132,9 @@ Partial Public Class FPDCLASSjH30
                     DR2 = dbj.ExecuteSql2(wkey)
 
                     Dim s2(8) As String
+                    For k As Integer = 0 To 7
+                        s2(k) = "0"
+                    Next
                     If DR2.HasRows AndAlso DR2.Read() Then
                         If Not IsDBNull(DR2("t1_J2501")) Then s2(0) = DR2("t1_J2501")
                         If Not IsDBNull(DR2("t1_J2502")) Then s2(1) = DR2("t1_J2502")

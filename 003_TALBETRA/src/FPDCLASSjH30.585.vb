@@ -152,9 +152,11 @@ Partial Public Class FPDCLASSjH30
 
                     '地域包括支援事業費情報テーブル検索()
                     Dim vntArray(9) As String
-                    ' Only the first matching row is read. With no row, or a NULL column, the slot
-                    ' stays Nothing and Decimal.Parse below throws, so every primary row needs a
-                    ' DIV 27 row with non-null amounts.
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8}
+                        vntArray(k) = "0"
+                    Next
+                    ' Only the first matching row is read. With no row, or a NULL column, an
+                    ' amount slot stays "0" and is written as zero.
                     If db_reader2.HasRows = True AndAlso db_reader2.Read Then
                         If IsDBNull(db_reader2("t1_J0001")) = False Then vntArray(0) = db_reader2("t1_J0001")
                         If IsDBNull(db_reader2("t1_J0011")) = False Then vntArray(1) = db_reader2("t1_J0011")
@@ -187,6 +189,9 @@ Partial Public Class FPDCLASSjH30
                     db_reader2 = dbj.ExecuteSql2(strSQL2)
 
                     Dim vntArray1(7) As String
+                    For k As Integer = 0 To 6
+                        vntArray1(k) = "0"
+                    Next
                     ' The same rule applies to JISY08F22B: a missing row or a NULL column ends the
                     ' whole call with an exception.
                     If db_reader2.HasRows = True AndAlso db_reader2.Read Then

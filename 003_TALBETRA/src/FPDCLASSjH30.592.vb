@@ -120,6 +120,9 @@ Partial Public Class FPDCLASSjH30
                     ' Indexes 0 to 7 hold J1501 to J1506, then J1508 and J1509, so index 6 is
                     ' J1508.
                     Dim SY02(8) As String
+                    For k As Integer = 0 To 7
+                        SY02(k) = "0"
+                    Next
                     If reader2.HasRows = True AndAlso reader2.Read() Then
                         If Not IsDBNull(reader2("t1_J1501")) Then SY02(0) = reader2("t1_J1501")
                         If Not IsDBNull(reader2("t1_J1502")) Then SY02(1) = reader2("t1_J1502")

@@ -230,8 +230,12 @@ Partial Public Class FPDCLASSjH30
                     ' field: group 0–5 is t1–t6, field 0 is J0001 and fields 1–9 are J0011–J0019.
                     ' Example: t4_J0015 lands in 3 × 10 + 5 = 35.
                     Dim wARY(60) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+                        wARY(k) = "0"
+                    Next
                     ' Only the first joined row is read, so extra rows from a duplicated DIV row
-                    ' for the key are ignored. A NULL column leaves its slot as Nothing.
+                    ' for the key are ignored. A NULL column leaves its slot at its start value
+                    ' ("0" for the amounts).
                     If myReader2.HasRows = True AndAlso myReader2.Read() Then
                         If IsDBNull(myReader2("t1_J0001")) = False Then
                             wARY(0) = myReader2("t1_J0001")

@@ -186,10 +186,12 @@ Partial Public Class FPDCLASSjH30
                     ' z has indices 0 to 54, and 0 to 53 receive the 54 columns of the six
                     ' aliases.
                     Dim z(54) As String
+                    For Each k0 As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        z(k0) = "0"
+                    Next
                     ' If any of the six DIV rows is missing, the join returns nothing and every
-                    ' slot of z stays Nothing. A NULL column likewise leaves its own slot as
-                    ' Nothing. Such a slot reaches Decimal.Parse below, and the exception is
-                    ' rethrown with the method name.
+                    ' amount slot of z stays "0". A NULL column likewise leaves its own slot at
+                    ' "0", and such an amount is written as zero.
                     If temp_myReader.HasRows = True AndAlso temp_myReader.Read() Then
                         If IsDBNull(temp_myReader("t1_J0001")) = False Then
                             z(0) = temp_myReader("t1_J0001")

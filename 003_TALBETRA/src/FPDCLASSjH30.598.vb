@@ -104,6 +104,9 @@ Partial Public Class FPDCLASSjH30
                     cYM = dbj.ExecuteSql2(dmySQL)
 
                     Dim W5(9) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8}
+                        W5(k) = "0"
+                    Next
 
                     If cYM.HasRows Then
                         cYM.Read()
@@ -134,6 +137,9 @@ Partial Public Class FPDCLASSjH30
                     cYM = dbj.ExecuteSql2(dmySQL)
 
                     Dim W6(7) As String
+                    For k As Integer = 0 To 6
+                        W6(k) = "0"
+                    Next
 
                     If cYM.HasRows Then
                         cYM.Read()

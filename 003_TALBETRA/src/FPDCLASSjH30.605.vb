@@ -140,6 +140,9 @@ Partial Public Class FPDCLASSjH30
                     objCmd1 = dbj.ExecuteSql2(strSQL1)
 
                     Dim J3500(7) As String
+                    For k As Integer = 0 To 6
+                        J3500(k) = "0"
+                    Next
                     If objCmd1.HasRows = True AndAlso objCmd1.Read() = True Then
                         If IsDBNull(objCmd1.Item("t1_J3501")) = False Then : J3500(0) = objCmd1.Item("t1_J3501") : End If
                         If IsDBNull(objCmd1.Item("t1_J3502")) = False Then : J3500(1) = objCmd1.Item("t1_J3502") : End If

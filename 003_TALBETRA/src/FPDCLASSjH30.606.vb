@@ -198,8 +198,12 @@ Partial Public Class FPDCLASSjH30
                     ' Six detail rows of nine columns fill slots 0 to 53, in the order the query
                     ' lists them. The slot is (row − 1) × 9 + column position, so t3_J0014 lands
                     ' in (3 − 1) × 9 + 4 = 22. Slot 54 is never filled. The array is created anew
-                    ' on each pass, so every summary row starts with all slots Nothing.
+                    ' on each pass, so every summary row starts with the amount slots at "0" and
+                    ' the others Nothing.
                     Dim sg_JOY07(54) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        sg_JOY07(k) = "0"
+                    Next
                     ' Only the first joined row is read. If a DIV is repeated for the same key,
                     ' the join multiplies the rows, and the extra rows are ignored.
                     If rs1.Read = True Then

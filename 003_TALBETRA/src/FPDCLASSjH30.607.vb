@@ -113,6 +113,9 @@ Partial Public Class FPDCLASSjH30
                     ' row or its column is NULL, and the formatting below expects every slot to
                     ' hold a number.
                     Dim t1(9) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8}
+                        t1(k) = "0"
+                    Next
                     If adoReader1.HasRows AndAlso adoReader1.Read Then
                         If Not IsDBNull(adoReader1("t1_J0001")) Then
                             t1(0) = adoReader1("t1_J0001")

@@ -199,6 +199,9 @@ Partial Public Class FPDCLASSjH30
 
                     '退職被保険者等療養給付費交付金　内訳書のセット
                     Dim bToc(60) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9}
+                        bToc(k) = "0"
+                    Next
                     ' bToc slot number is (block - 1) * 10 + column position. Block 1 to 6 is t1
                     ' to t6, and column positions 0 to 9 follow J0001, J0011 to J0019. Example:
                     ' t3_J0015 is (3 - 1) * 10 + 5 = 25. Slot 60 is never filled. A slot stays

@@ -212,6 +212,9 @@ Partial Public Class FPDCLASSjH30
 					' for J0011 to J0019. For example, t4_J0015 lands in AL(35). Slot 60 is not
 					' used.
 					Dim AL(60) As String
+					For Each k0 As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+						AL(k0) = "0"
+					Next
 					' Only the first matching row is used; any further rows for the same key are
 					' ignored.
 					If dr2.HasRows AndAlso dr2.Read() Then

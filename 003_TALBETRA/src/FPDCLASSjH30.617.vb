@@ -72,9 +72,12 @@ Partial Public Class FPDCLASSjH30
                     ' column k (k = 0 for J0001, then J0011 to J0019 in select order) lands at
                     ' (n-1)*9 + k. For example, t3.J0014 lands at 2*9 + 4 = 22.
                     Dim tmpJ(54) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        tmpJ(k) = "0"
+                    Next
                     If OdbcDR2.HasRows = True Then
                         ' Only the first joined row is used. If HasRows is False, or a column is
-                        ' DBNull, the matching slots stay Nothing.
+                        ' DBNull, the matching slots keep their start values ("0" for the amounts).
                         OdbcDR2.Read()
                         If IsDBNull(OdbcDR2("t1_J0001")) = False Then tmpJ(0) = OdbcDR2("t1_J0001")
                         If IsDBNull(OdbcDR2("t1_J0011")) = False Then tmpJ(1) = OdbcDR2("t1_J0011")

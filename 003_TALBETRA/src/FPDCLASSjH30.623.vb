@@ -84,10 +84,12 @@ Partial Public Class FPDCLASSjH30
                     MyKeyRecordset = dbj.ExecuteSql2(SQLSTR2)
                     ' Bounds 0 to 54 give 55 slots; only 0 to 53 are filled. Slot = (table−1)×9 +
                     ' column position, with columns in the order J0001, J0011 to J0015, J0017 to
-                    ' J0019. For example, t4.J0013 goes to 3×9+3 = 30. A slot stays Nothing when
-                    ' no row came back or the column is NULL, and the amount formatting below then
-                    ' throws, ending the whole run.
+                    ' J0019. For example, t4.J0013 goes to 3×9+3 = 30. An amount slot stays "0"
+                    ' when no row came back or the column is NULL, and is written as zero.
                     Dim ArrDataArray(54) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        ArrDataArray(k) = "0"
+                    Next
                     If MyKeyRecordset.HasRows = True Then
                         ' Only the first joined row is used. A duplicated breakdown row for the
                         ' same key multiplies the join, and the extra rows are ignored.

@@ -209,12 +209,13 @@ Partial Public Class FPDCLASSjH30
                     ' t1..t6 and column 0 for J0001, 1..9 for J0011..J0019. For example, t4_J0013
                     ' lands at 3 * 10 + 3 = 33.
                     Dim Arr_t11(60) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+                        Arr_t11(k) = "0"
+                    Next
 
                     ' Only the first row is read. When the join returned nothing, or a column is
-                    ' NULL, the matching Arr_t11 entries stay Nothing. The plain amount fields
-                    ' below hand those strings to Decimal.Parse, which throws on Nothing and
-                    ' aborts the whole run. Each selected insurer-year therefore needs all six
-                    ' section rows with their amount columns filled.
+                    ' NULL, the matching Arr_t11 amount entries stay "0", and the plain amount
+                    ' fields below write zero.
                     If OdbcReader_JIHON2.HasRows AndAlso OdbcReader_JIHON2.Read() Then
 
                         '1

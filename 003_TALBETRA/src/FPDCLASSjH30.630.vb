@@ -183,6 +183,9 @@ Partial Public Class FPDCLASSjH30
 
                     ' Nine slots, of which 0 to 7 are used, in the order of the SELECT above.
                     Dim jkoro(8) As String
+                    For k As Integer = 0 To 7
+                        jkoro(k) = "0"
+                    Next
 
                     If j200.HasRows AndAlso j200.Read() Then
 

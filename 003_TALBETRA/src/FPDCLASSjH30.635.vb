@@ -80,10 +80,12 @@ Partial Public Class FPDCLASSjH30
                     ' 1) × 9 + column position, with J0001, J0011–J0015, J0017, J0018 and J0019 at
                     ' positions 0–8. For example, t3.J0011 lands in slot 19.
                     Dim UroSutt(54) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        UroSutt(k) = "0"
+                    Next
                     ' Only the first joined row is read. If any of the six category rows is
-                    ' missing, the join returns nothing and every UroSutt slot stays Nothing. The
-                    ' amount conversions below then fail on those slots, which ends the whole
-                    ' export.
+                    ' missing, the join returns nothing and every UroSutt amount slot stays "0",
+                    ' which the amount conversions below write as zero.
                     If cm2.HasRows AndAlso cm2.Read Then
                         If Not IsDBNull(cm2("t1_J0001")) Then UroSutt(0) = cm2("t1_J0001")
                         If Not IsDBNull(cm2("t1_J0011")) Then UroSutt(1) = cm2("t1_J0011")

@@ -95,6 +95,9 @@ Partial Public Class FPDCLASSjH30
                     ' Eleven slots (0 to 10), of which only 0 to 9 are filled, in the column order
                     ' of the SELECT.
                     Dim JH1(10) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9}
+                        JH1(k) = "0"
+                    Next
 
                     If jdr.HasRows = True Then
                         ' Only the first matching row is read; any further rows are ignored.
@@ -125,6 +128,9 @@ Partial Public Class FPDCLASSjH30
 
                     ' Nine slots (0 to 8), of which only 0 to 7 are filled; slot 6 holds J1508.
                     Dim JH2(8) As String
+                    For k As Integer = 0 To 7
+                        JH2(k) = "0"
+                    Next
                     If jdr.HasRows = True Then
                         jdr.Read()
                         If IsDBNull(jdr("t1_J1501")) = False Then JH2(0) = jdr("t1_J1501")

@@ -99,6 +99,9 @@ Partial Public Class FPDCLASSjH30
                     MyOdrTB2 = dbj.ExecuteSql2(SQL_2)
 
                     Dim ALL(0 To 60) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+                        ALL(k) = "0"
+                    Next
                     ' ALL layout: the row for DIV 11+k fills slots 10*k to 10*k+9. Slot 10*k
                     ' holds J0001, and slots 10*k+1 to 10*k+9 hold J0011 to J0019. For
                     ' example, t4_J0015 (DIV 14) goes to 30+5 = 35. A null column leaves its

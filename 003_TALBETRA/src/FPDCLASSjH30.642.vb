@@ -95,6 +95,9 @@ Partial Public Class FPDCLASSjH30
 
                     ' Eleven slots are allocated, and only 0 to 9 are filled.
                     Dim DB_data_4(10) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9}
+                        DB_data_4(k) = "0"
+                    Next
                     ' Only the first matching row is used.
                     If da2.HasRows Then
                         da2.Read()
@@ -145,6 +148,9 @@ Partial Public Class FPDCLASSjH30
 
 
                     Dim DB_data_5(8) As String
+                    For k As Integer = 0 To 7
+                        DB_data_5(k) = "0"
+                    Next
                     If da2.HasRows Then
                         da2.Read()
                         If Not IsDBNull(da2("t1_J2501")) Then

@@ -103,9 +103,15 @@ Partial Public Class FPDCLASSjH30
                     '*    ボディーレコード取得    *
                     '****************************
                     Dim teikei1(10) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9}
+                        teikei1(k) = "0"
+                    Next
                     ' teikei1 has 11 slots and teikei2 has 9, but only indices 0 to 9 and 0 to 7
                     ' are filled.
                     Dim teikei2(8) As String
+                    For k As Integer = 0 To 7
+                        teikei2(k) = "0"
+                    Next
 
                     ' NENDO must convert to Date or the whole call fails. The "/" in "yyyy/MM/dd"
                     ' is replaced by the current culture's date separator, and the child queries

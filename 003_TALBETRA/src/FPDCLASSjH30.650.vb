@@ -112,6 +112,9 @@ Partial Public Class FPDCLASSjH30
                     adoRs2 = dbj.ExecuteSql2(w_SQL2)
 
                     Dim wData(60) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+                        wData(k) = "0"
+                    Next
 
                     '３．帳票における内部帳票の取扱い
 

@@ -133,9 +133,12 @@ Partial Public Class FPDCLASSjH30
 
                         ' 54 used slots, 0..53, in six blocks of nine, one block per breakdown
                         ' row. Slot = (block - 1) * 9 + column position. For example t3_J0014 is 2
-                        ' * 9 + 4 = 22. Slots stay Nothing when the query yields no row or the
+                        ' * 9 + 4 = 22. Slots keep their start value when the query yields no row or the
                         ' column is null; the formatting below substitutes no default for them.
                         Dim ArySumData(54) As String
+                        For Each k As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                            ArySumData(k) = "0"
+                        Next
 
                         With odReader2
                             ' When there is no row, the whole array is left as Nothing.

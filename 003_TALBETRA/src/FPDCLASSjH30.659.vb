@@ -95,6 +95,9 @@ Partial Public Class FPDCLASSjH30
                     ' The formatting of fields 86-94 parses every entry as a number, so each one
                     ' must be present and numeric.
                     Dim ans1(10) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9}
+                        ans1(k) = "0"
+                    Next
                     If OdbcReader1.Read() Then
                         If Not IsDBNull(OdbcReader1("t1_J0001")) Then ans1(0) = OdbcReader1("t1_J0001")
                         If Not IsDBNull(OdbcReader1("t1_J0011")) Then ans1(1) = OdbcReader1("t1_J0011")
@@ -123,6 +126,9 @@ Partial Public Class FPDCLASSjH30
                     OdbcReader1 = dbj.ExecuteSql2(SQLw)
                     ' Same rule as ans1. These eight values feed fields 95-102 in order.
                     Dim ans(8) As String
+                    For k As Integer = 0 To 7
+                        ans(k) = "0"
+                    Next
                     If OdbcReader1.Read() Then
                         If Not IsDBNull(OdbcReader1("t1_J1501")) Then ans(0) = OdbcReader1("t1_J1501")
                         If Not IsDBNull(OdbcReader1("t1_J1502")) Then ans(1) = OdbcReader1("t1_J1502")

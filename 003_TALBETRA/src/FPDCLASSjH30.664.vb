@@ -180,6 +180,9 @@ Partial Public Class FPDCLASSjH30
                 ' runs 0 to 8 over J0001, J0011, J0012, J0013, J0014, J0015, J0017, J0018, J0019.
                 ' For example, t3_J0013 lands in 2*9+3 = 21.
                 Dim BUF1(54) As String
+                For Each k0 As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                    BUF1(k0) = "0"
+                Next
 
                 ' Only the first row is read. The six-way join is an inner join. If any of DIV 29
                 ' to 34 is missing for this year, prefecture and insurer, no row comes back and

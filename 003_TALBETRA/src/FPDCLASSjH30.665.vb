@@ -100,9 +100,12 @@ Partial Public Class FPDCLASSjH30
                     rs2 = dbj.ExecuteSql2(SQL2)
 
                     ' This array has slots 0 to 9, but only 0 to 8 are filled. When the companion
-                    ' row is missing or a column is null, the slot stays Nothing, and
-                    ' Decimal.Parse below then throws.
+                    ' row is missing or a column is null, an amount slot stays "0" and is
+                    ' written as zero.
                     Dim w保険者負担割合等(9) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8}
+                        w保険者負担割合等(k) = "0"
+                    Next
                     If rs2.HasRows = True AndAlso rs2.Read = True Then
                         If IsDBNull(rs2("t1_J0001")) = False Then
                             w保険者負担割合等(0) = rs2("t1_J0001")
@@ -159,6 +162,9 @@ Partial Public Class FPDCLASSjH30
                     rs2 = dbj.ExecuteSql2(SQL2)
 
                     Dim w保険者負担割合等2(7) As String
+                    For k As Integer = 0 To 6
+                        w保険者負担割合等2(k) = "0"
+                    Next
                     If rs2.HasRows = True AndAlso rs2.Read = True Then
                         If IsDBNull(rs2("t1_J4501")) = False Then
                             w保険者負担割合等2(0) = rs2("t1_J4501")

@@ -98,6 +98,9 @@ Partial Public Class FPDCLASSjH30
                     ' J1 holds indices 0 to 10, of which 0 to 9 are used. J2 below likewise uses 0
                     ' to 7, and since there is no J2507, index 6 holds J2508.
                     Dim J1(10) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9}
+                        J1(k) = "0"
+                    Next
                     If WwReader2.HasRows = True Then
                         ' Only the first matching row is used, and any further rows are ignored.
                         WwReader2.Read()

@@ -172,6 +172,9 @@ Partial Public Class FPDCLASSjH30
                     ' to J0015, J0017 to J0019 as j = 0 to 8) goes to (k-1)*9 + j, so t4_J0014
                     ' goes to 3*9+4 = 31.
                     Dim _STR(54) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        _STR(k) = "0"
+                    Next
 
                     ' Only the first row is read. If a DIV occurs more than once for the key, the
                     ' join multiplies rows and the extra rows are ignored. With no row or a NULL

@@ -133,6 +133,9 @@ Partial Public Class FPDCLASSjH30
                     ' when no detail row exists or the column is DBNull. The formatting below
                     ' parses every slot, so each one must hold a number by then.
                     Dim wDATA1(9) As String '収入
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8}
+                        wDATA1(k) = "0"
+                    Next
                     If RS1.HasRows AndAlso RS1.Read() Then
                         If IsDBNull(RS1("t1_J0001")) = False Then
                             wDATA1(0) = RS1("t1_J0001")
@@ -182,6 +185,9 @@ Partial Public Class FPDCLASSjH30
                     ' This array holds eight slots, but only 0 to 6 are used. The rule about
                     ' Nothing and parsing from the income array applies here too.
                     Dim wDATA2(7) As String '支出
+                    For k As Integer = 0 To 6
+                        wDATA2(k) = "0"
+                    Next
                     If RS1.HasRows AndAlso RS1.Read() Then
                         If IsDBNull(RS1("t1_J4501")) = False Then
                             wDATA2(0) = RS1("t1_J4501")

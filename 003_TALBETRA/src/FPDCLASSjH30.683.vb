@@ -59,6 +59,9 @@ Partial Public Class FPDCLASSjH30
                     dbReader2 = CType(dbj.ExecuteSql2(strSQL2), OdbcDataReader)
 
                     Dim arDbLine(54) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        arDbLine(k) = "0"
+                    Next
                     If dbReader2.HasRows <> False Then
                         dbReader2.Read()
                         If IsDBNull(dbReader2("t1_J0001")) = False Then

@@ -140,6 +140,9 @@ Partial Public Class FPDCLASSjH30
                     readFH2 = dbj.ExecuteSql2(wSQL)
 
                     Dim q(8) As String
+                    For k As Integer = 0 To 7
+                        q(k) = "0"
+                    Next
                     If readFH2.HasRows AndAlso readFH2.Read() Then
                         If Not IsDBNull(readFH2("t1_J1501")) Then
                             q(0) = readFH2("t1_J1501")

@@ -110,8 +110,11 @@ Partial Public Class FPDCLASSjH30
                     ' (category − 1) × 10 + position, where position 0 is J0001 and positions 1 to
                     ' 9 are J0011 to J0019. For example, t3_J0014 goes to 2 × 10 + 4 = 24.
                     Dim Jl(60) As String
-                    ' Only the first joined row is read. A DBNull column leaves its slot Nothing,
-                    ' not an empty string.
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+                        Jl(k) = "0"
+                    Next
+                    ' Only the first joined row is read. A DBNull column leaves its slot at its
+                    ' start value ("0" for the amounts), not an empty string.
                     If カーソル12.HasRows = True Then
                         カーソル12.Read()
                         If IsDBNull(カーソル12("t1_J0001")) = False Then

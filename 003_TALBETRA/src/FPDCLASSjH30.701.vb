@@ -93,9 +93,12 @@ Partial Public Class FPDCLASSjH30
 
                     ' Holds 55 slots, of which 0 to 53 are filled: 9 fields per category, category
                     ' k field n at (k-1)*9+n. For example, category 3 field 3 is index 21. A slot
-                    ' stays Nothing when its column is DBNull, and all slots stay Nothing when the
+                    ' keeps its start value when its column is DBNull, and all slots keep their start value when the
                     ' join returns no row.
                     Dim DTA(54) As String
+                    For Each k0 As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        DTA(k0) = "0"
+                    Next
                     '１件目入院外
                     If readds2.Read() Then
                         ' Only the first row of the joined result is read. Any further rows are

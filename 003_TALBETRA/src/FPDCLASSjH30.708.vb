@@ -78,6 +78,9 @@ Partial Public Class FPDCLASSjH30
                     ' Slots 0 to 9 follow the column order and slot 10 is unused. A slot stays
                     ' Nothing when no row comes back or its column is NULL.
                     Dim J01_1(10) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9}
+                        J01_1(k) = "0"
+                    Next
                     If dbreader2.HasRows = True Then
                         dbreader2.Read()
                         If IsDBNull(dbreader2.Item("t1_J0001")) = False Then J01_1(0) = dbreader2.Item("t1_J0001")
@@ -102,6 +105,9 @@ Partial Public Class FPDCLASSjH30
                     ' J1507 is not selected, so slot 6 holds J1508 and slot 7 holds J1509; slot 8
                     ' stays empty.
                     Dim J15_1(8) As String
+                    For k As Integer = 0 To 7
+                        J15_1(k) = "0"
+                    Next
                     If dbreader2.HasRows = True Then
                         dbreader2.Read()
                         If IsDBNull(dbreader2.Item("t1_J1501")) = False Then J15_1(0) = dbreader2.Item("t1_J1501")

@@ -62,7 +62,13 @@ Partial Public Class FPDCLASSjH30
                 While Dr.Read
                     ' New arrays for each row, so one insurer's values never carry into the next.
                     Dim J(9) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8}
+                        J(k) = "0"
+                    Next
                     Dim JD(7) As String
+                    For k As Integer = 0 To 6
+                        JD(k) = "0"
+                    Next
 
                     dtNENDO = Dr("tb1_NENDO")
 

@@ -191,11 +191,13 @@ Partial Public Class FPDCLASSjH30
                     ' Slots 0 to 53 are used. Division d's nine columns sit at 9(d−1) to 9(d−1)+8.
                     ' For example, t3_J0013 lands in slot 18+3 = 21.
                     Dim S1(54) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        S1(k) = "0"
+                    Next
 
                     ' When this query returns no row, because any one of divisions 29 to 34 is
-                    ' missing for the key, every S1 slot stays Nothing. CDbl then reads each slot
-                    ' as 0, but Decimal.Parse receives Nothing and throws. That ends the whole run
-                    ' through the Catch below.
+                    ' missing for the key, every S1 slot keeps its start value, so the amounts are
+                    ' written as zero.
                     If rs0.HasRows = True Then
                         ' Only the first returned row is read. Any further matching rows are
                         ' ignored.

@@ -298,6 +298,9 @@ Partial Public Class FPDCLASSjH30
                     Dim wJ0119 As String
 
                     Dim wValueoh(60) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+                        wValueoh(k) = "0"
+                    Next
                     ' Only the first row is read; if a DIV holds more than one row for the key,
                     ' the join multiplies rows and the rest are ignored. The layout is set*10 +
                     ' column: slots 0-9 are t1, 10-19 t2, up to 50-59 for t6, each in the order

@@ -120,6 +120,9 @@ Partial Public Class FPDCLASSjH30
                     ' order J0001, J0011, J0012, J0013, J0014, J0015, J0017, J0018, J0019. For
                     ' example, t3_J0013 lands in 9*2+3 = 21.
                     Dim jData(54) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        jData(k) = "0"
+                    Next
 
                     ' Only the first joined row is read; any further rows with the same keys are
                     ' ignored.

@@ -131,6 +131,9 @@ Partial Public Class FPDCLASSjH30
                     DR_J09 = dbj.ExecuteSql2(SWQ_J09)
 
                     Dim x(7) As String
+                    For k As Integer = 0 To 6
+                        x(k) = "0"
+                    Next
 
                     If (DR_J09.HasRows = True) AndAlso DR_J09.Read() Then
                         If IsDBNull(DR_J09("t1_J3501")) = False Then x(0) = DR_J09("t1_J3501")

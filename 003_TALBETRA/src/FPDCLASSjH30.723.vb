@@ -154,9 +154,12 @@ Partial Public Class FPDCLASSjH30
                     ' J0013, J0014, J0015, J0017, J0018 and J0019. For example, t3_J0013 lands in
                     ' 2 × 9 + 3 = 21.
                     Dim w_ARR(54) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        w_ARR(k) = "0"
+                    Next
 
                     ' Only the first joined row is read, and extra rows are ignored. With no row,
-                    ' every slot stays Nothing.
+                    ' every slot keeps its start value ("0" for the amounts).
                     If KID2.HasRows = True AndAlso KID2.Read() Then
                         '1行目からのデータを取得
                         If IsDBNull(KID2.Item("t1_J0001")) = False Then

@@ -112,8 +112,11 @@ Partial Public Class FPDCLASSjH30
                     ' The slot is 10 × (category − 1) plus the column's position in J0001, J0011 …
                     ' J0019. For example, t3.J0014 lands in 20 + 4 = 24. Slot 60 is never filled.
                     Dim W_J0001(60) As String
-                    ' Only the first row is read. A NULL column leaves its slot as Nothing rather
-                    ' than an empty string.
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+                        W_J0001(k) = "0"
+                    Next
+                    ' Only the first row is read. A NULL column leaves its slot at its start value
+                    ' ("0" for the amounts) rather than an empty string.
                     If RS2Data.HasRows Then
                         RS2Data.Read()
                         If IsDBNull(RS2Data("t1_J0001")) = False Then W_J0001(0) = RS2Data("t1_J0001")

@@ -67,6 +67,9 @@ Partial Public Class FPDCLASSjH30
 
                     ' Declares indices 0..10; only 0..9 are filled.
                     Dim W221(10) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9}
+                        W221(k) = "0"
+                    Next
                     If cmd2.HasRows = True Then
                         cmd2.Read()
                         If Not IsDBNull(cmd2("t1_J0001")) Then
@@ -111,6 +114,9 @@ Partial Public Class FPDCLASSjH30
                     cmd2 = dbj.ExecuteSql2(WW_SQLstr)
 
                     Dim W222(8) As String
+                    For k As Integer = 0 To 7
+                        W222(k) = "0"
+                    Next
                     If cmd2.HasRows = True Then
                         cmd2.Read()
                         If Not IsDBNull(cmd2("t1_J2501")) Then

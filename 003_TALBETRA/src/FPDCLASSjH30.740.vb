@@ -177,9 +177,12 @@ Partial Public Class FPDCLASSjH30
                     ' J0001, J0011, J0012, J0013, J0014, J0015, J0017, J0018, J0019 = 0 to 8. For
                     ' example, t3_J0014 is 2 × 9 + 4 = 22.
                     Dim TBLGET(54) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        TBLGET(k) = "0"
+                    Next
                     ' The join is an inner join, so a row appears only when all six breakdown rows
                     ' (DIV 32 to 37) exist for this year, prefecture and insurer. If any one is
-                    ' missing, nothing is read and every TBLGET entry stays Nothing. Only the
+                    ' missing, nothing is read and every TBLGET entry keeps its start value. Only the
                     ' first joined row is used.
                     If Rs2.HasRows AndAlso Rs2.Read() Then
                         If Not IsDBNull(Rs2("t1_J0001")) Then

@@ -105,8 +105,12 @@ Partial Public Class FPDCLASSjH30
                     tReader = dbj.ExecuteSql2(w_strSQL)
                     ' The layout is 10 slots per group, SEG(10*(g-1)+k) for t1..t6, with k = 0 for
                     ' J0001 and 1 to 9 for J0011..J0019. Slot 60 is never filled. A null column,
-                    ' or no joined row at all, leaves the slot Nothing.
+                    ' or no joined row at all, leaves the slot at its start value ("0" for the
+                    ' amounts).
                     Dim SEG(60) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+                        SEG(k) = "0"
+                    Next
                     If (tReader.HasRows()) Then
                         ' Only the first joined row is read. Any further rows for the same key are
                         ' ignored.

@@ -139,10 +139,12 @@ Partial Public Class FPDCLASSjH30
                     ' 10, ..., 50, then 1, 11, ...). Track a value by its bf index and its output
                     ' slot, not by the variable name.
                     Dim bf(60) As String
+                    For Each k0 As Integer In {1, 2, 3, 4, 5, 8, 9, 11, 12, 13, 14, 15, 18, 19, 21, 22, 23, 24, 25, 28, 29, 31, 32, 33, 34, 35, 38, 39, 41, 42, 43, 44, 45, 48, 49, 51, 52, 53, 54, 55, 58, 59}
+                        bf(k0) = "0"
+                    Next
 
                     ' Only the first joined row is read. If no row comes back, or a column is
-                    ' DBNull, that slot stays Nothing. Decimal.Parse rejects Nothing, so the
-                    ' formatting below fails and the whole call throws.
+                    ' DBNull, an amount slot stays "0" and the formatting below writes zero.
                     If aa.HasRows = True Then
 
                         aa.Read()

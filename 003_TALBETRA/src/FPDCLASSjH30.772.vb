@@ -77,8 +77,12 @@ Partial Public Class FPDCLASSjH30
 
                     ' Slots are filled as ten columns per category. Category k (1 to 6) takes
                     ' t(10*(k-1)) to t(10*(k-1)+9), in the order J0001, J0011 to J0019. If the
-                    ' join returns no row, or a column is NULL, that slot stays Nothing.
+                    ' join returns no row, or a column is NULL, that slot keeps its start value
+                    ' ("0" for the amounts).
                     Dim t(60) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+                        t(k) = "0"
+                    Next
                     If RD2.HasRows = True Then
                         ' Only the first joined row is read, since year, prefecture and insurer
                         ' identify a single set of category rows.

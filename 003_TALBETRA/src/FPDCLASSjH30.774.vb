@@ -118,7 +118,10 @@ Partial Public Class FPDCLASSjH30
                     ' the loop, so it starts empty for every totals row and no values carry over
                     ' from the previous one.
                     Dim A(60) As String
-                    ' When the join returns no row, every slot of A stays Nothing.
+                    For Each k As Integer In {1, 2, 3, 4, 5, 8, 9, 11, 12, 13, 14, 15, 18, 19, 21, 22, 23, 24, 25, 28, 29, 31, 32, 33, 34, 35, 38, 39, 41, 42, 43, 44, 45, 48, 49, 51, 52, 53, 54, 55, 58, 59}
+                        A(k) = "0"
+                    Next
+                    ' When the join returns no row, every slot of A keeps its start value.
                     If READ_DR2.HasRows = True Then '読み込みデータ有り
 
                         ' Only the first joined row is used. Any further matches are ignored.

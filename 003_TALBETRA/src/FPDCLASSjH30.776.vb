@@ -181,6 +181,9 @@ Partial Public Class FPDCLASSjH30
                     ' created anew for each outer row, so no value carries over from the previous
                     ' insurer.
                     Dim PDJPDJ(60) As String ' ＪＩＳＹ１系
+                    For Each k As Integer In {1, 2, 3, 4, 5, 8, 9, 11, 12, 13, 14, 15, 18, 19, 21, 22, 23, 24, 25, 28, 29, 31, 32, 33, 34, 35, 38, 39, 41, 42, 43, 44, 45, 48, 49, 51, 52, 53, 54, 55, 58, 59}
+                        PDJPDJ(k) = "0"
+                    Next
                     If Not SR2.HasRows Then
                     Else
                         ' Only the first joined row is read; any further matches are ignored.

@@ -96,6 +96,9 @@ Partial Public Class FPDCLASSjH30
                         ' Slots 0-9 map to J0001 and J0011-J0019 in that order. Slot 10 is never
                         ' filled.
                         Dim i1(10) As String
+                        For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9}
+                            i1(k) = "0"
+                        Next
                         With cmdj2
                             If .HasRows = True Then
                                 ' Only the first row is read, so the key is expected to match at
@@ -134,6 +137,9 @@ Partial Public Class FPDCLASSjH30
                         ' Slots 0-5 hold J2501-J2506, slot 6 holds J2508 and slot 7 holds J2509.
                         ' Slot 8 is never filled.
                         Dim i2(8) As String
+                        For k As Integer = 0 To 7
+                            i2(k) = "0"
+                        Next
                         With cmdj2
                             If .HasRows = True Then
                                 .Read()

@@ -195,6 +195,9 @@ Partial Public Class FPDCLASSjH30
                     Dim BSCSMEAD8 As String = ""
 
                     Dim strArray(54) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        strArray(k) = "0"
+                    Next
                     If objcmd2.HasRows = True Then
 
                         objcmd2.Read()

@@ -117,8 +117,12 @@ Partial Public Class FPDCLASSjH30
                     ' The upper bound is 60, so there are 61 slots, of which only 0 to 59 are
                     ' filled. Slot = (table number - 1) * 10 + column position, where J0001 is
                     ' position 0 and J0011 to J0019 are 1 to 9. For example, t3_J0015 goes to 20 +
-                    ' 5 = 25. A NULL column or a missing joined row leaves its slot Nothing.
+                    ' 5 = 25. A NULL column or a missing joined row leaves its slot at its start
+                    ' value ("0" for the amounts).
                     Dim str(60) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+                        str(k) = "0"
+                    Next
 
                     If drB.HasRows = True Then
                         ' Only the first row is read. If duplicate DIV 9 to 14 rows exist for the

@@ -98,8 +98,11 @@ Partial Public Class FPDCLASSjH30
                     End If
                     dr2 = dbj.ExecuteSql2(SQLw)
                     ' Sixteen slots, of which 0 to 14 are used; slot k holds J0161 of DIV k+1. A
-                    ' null column leaves its slot Nothing.
+                    ' null column leaves its slot at "0".
                     Dim t1(15) As String
+                    For k As Integer = 0 To 14
+                        t1(k) = "0"
+                    Next
                     If dr2.HasRows = True AndAlso dr2.Read() Then
                         If IsDBNull(dr2("t1_J0161")) = False Then t1(0) = dr2("t1_J0161")
                         If IsDBNull(dr2("t2_J0161")) = False Then t1(1) = dr2("t2_J0161")
@@ -125,6 +128,9 @@ Partial Public Class FPDCLASSjH30
                     dr2 = dbj.ExecuteSql2(SQLw)
                     ' Slots 0 to 8 are used, in the column order of the query above.
                     Dim t2(9) As String
+                    For k As Integer = 0 To 8
+                        t2(k) = "0"
+                    Next
                     If dr2.HasRows = True AndAlso dr2.Read() Then
                         If IsDBNull(dr2("t1_J1311")) = False Then t2(0) = dr2("t1_J1311")
                         If IsDBNull(dr2("t1_J1501")) = False Then t2(1) = dr2("t1_J1501")

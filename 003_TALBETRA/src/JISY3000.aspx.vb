@@ -163,8 +163,11 @@ Partial Public Class FPDCLASSjH30
                     wkSQL特 = dbj.ExecuteSql2(wkSQL)
                     ' The slot for category k (1 to 6) is (k-1)*10 plus the column's place in
                     ' J0001, J0011 to J0019. For example, t3_J0014 lands in 2*10+4 = 24. A NULL
-                    ' column leaves its slot Nothing.
+                    ' column leaves its slot at its start value ("0" for the amounts).
                     Dim str7(60) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+                        str7(k) = "0"
+                    Next
                     ' Only the first joined row is used; if the join matches several, the rest are
                     ' ignored.
                     If wkSQL特.HasRows AndAlso wkSQL特.Read() Then

@@ -124,14 +124,17 @@ Partial Public Class FPDCLASSjH30
                     ' queries in total.
                     If mReader IsNot Nothing Then mReader.Dispose()
                     mReader = dbj.ExecuteSql2(strMSQL)
-                    ' Declared inside the loop, so each main row starts with a new array of
-                    ' Nothing and no value carries over from the previous insurer. Slot 10*(k-1)+j
-                    ' holds table tk, where j is 0 for J0001 and 1 to 9 for J0011 to J0019. Slot
-                    ' 60 is never filled.
+                    ' Declared inside the loop, so each main row starts with a new array, the
+                    ' amount slots at "0", and no value carries over from the previous insurer.
+                    ' Slot 10*(k-1)+j holds table tk, where j is 0 for J0001 and 1 to 9 for J0011
+                    ' to J0019. Slot 60 is never filled.
                     Dim KOBUF(60) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 8, 9, 11, 12, 13, 14, 15, 18, 19, 21, 22, 23, 24, 25, 28, 29, 31, 32, 33, 34, 35, 38, 39, 41, 42, 43, 44, 45, 48, 49, 51, 52, 53, 54, 55, 58, 59}
+                        KOBUF(k) = "0"
+                    Next
 
-                    ' With no detail row, all 60 slots stay Nothing, and the numeric formatting
-                    ' below then throws.
+                    ' With no detail row, all 60 slots keep their start values, and the amounts
+                    ' below are written as zero.
                     If mReader.HasRows = True Then
                         ' Only the first joined row is read. Duplicate detail rows for the same
                         ' key multiply into several joined rows, and with no ORDER BY, which one

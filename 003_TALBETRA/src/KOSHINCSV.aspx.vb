@@ -133,6 +133,9 @@ Partial Public Class FPDCLASSjH30
                     ' + position. Position 0 is J0001, and positions 1 to 9 are J0011 to J0019.
                     ' For example, t3_J0014 lands in 2 * 10 + 4 = 24. Slot 60 is never filled.
                     Dim J(60) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+                        J(k) = "0"
+                    Next
 
                     If dbdtr1.HasRows Then
                         ' Only the first matching row is read. Any NULL column leaves its slot as
