@@ -70,10 +70,10 @@ Partial Public Class FPDCLASSjH30
                         ' number because Option Strict is off.
                         Dim DIV As String = i
                         ' Key layout is the four-digit year, six zeros, the parameter, column 2 as
-                        ' given, then the two-digit division. Year 2007, parameter 13, insurer 005
-                        ' and division 3 give 20070000001300503. The parameter and column 2 are
-                        ' not padded, so insurer 5 and insurer 005 make different keys.
-                        Dim CHKKEY = DateTime.Parse(NENDO).ToString("yyyy") + "000000" + TCD + JISYFDW2(2, row) + Integer.Parse(DIV).ToString("00")
+                        ' three digits, then the two-digit division. Year 2007, parameter 13,
+                        ' insurer 005 and division 3 give 20070000001300503. Insurer 5 and insurer
+                        ' 005 make the same key.
+                        Dim CHKKEY = DateTime.Parse(NENDO).ToString("yyyy") + "000000" + TCD + Val(JISYFDW2(2, row)).ToString("000") + Integer.Parse(DIV).ToString("00")
                         ' Nothing is written for the row unless ワーク有 returns True for column 2
                         ' against 保険者マスタ with SEL=1.
                         If ワーク有(JISYFDW2(2, row), "保険者マスタ", "HCD", "SEL=1") Then

@@ -54,7 +54,7 @@ Partial Public Class FPDCLASSjH30
                         wDIV = iDIV
                         wCHKKEY = DateTime.Parse(wNENDO).ToString("yyyy") & "000000"   '月無しﾃﾞｰﾀ
                         wCHKKEY = wCHKKEY & wTCD                                    'ﾄﾄﾞｳﾌｹﾝ識別番号
-                        wCHKKEY = wCHKKEY & JISYFDW2(2, i)                          '保険者
+                        wCHKKEY = wCHKKEY & Val(JISYFDW2(2, i)).ToString("000")     '保険者
                         wCHKKEY = wCHKKEY & Integer.Parse(wDIV).ToString("00")      '項目CD
 
                         If ワーク有(JISYFDW2(2, i), "保険者マスタ", "HCD", "SEL=1") Then

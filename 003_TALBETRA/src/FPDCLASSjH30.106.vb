@@ -65,8 +65,8 @@ Partial Public Class FPDCLASSjH30
                     Dim wHKDIV As String = "00"     '保険者区分指定
                     ' The key is year + "000000" + prefecture + insurer code + division. For 2018,
                     ' prefecture "13" and code "001" it is "20180000001300100". The insurer code
-                    ' goes in as stored, unpadded, so its length follows the stored text.
-                    Dim wCHKKEY As String = DateTime.Parse(wNJIPD).ToString("yyyy") + "000000" + wﾄﾄﾞｳﾌｹﾝ + JISYFDW2(2, i) + Integer.Parse(wHKDIV).ToString("00")
+                    ' goes in as three digits, so "5" and "005" give the same key.
+                    Dim wCHKKEY As String = DateTime.Parse(wNJIPD).ToString("yyyy") + "000000" + wﾄﾄﾞｳﾌｹﾝ + Val(JISYFDW2(2, i)).ToString("000") + Integer.Parse(wHKDIV).ToString("00")
 
                     ' The record is skipped without any write unless ワーク有 returns True for this
                     ' insurer code against 保険者マスタ with SEL=1.

@@ -47,7 +47,7 @@ Partial Public Class FPDCLASSjH30
                             Dim s都道府県番号 As String = CStr(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ)
                             Dim s番号 As String = CStr(i番号)
                             Dim sChkKEY As String = DateTime.Parse(st年度).ToString("yyyy") & "000000" _
-                                                    & s都道府県番号 & JISYFDW2(2, i行) & Integer.Parse(s番号).ToString("00")
+                                                    & s都道府県番号 & Val(JISYFDW2(2, i行)).ToString("000") & Integer.Parse(s番号).ToString("00")
                             ' Only insurers that pass this check against 保険者マスタ with SEL=1 are
                             ' written. Others are skipped for every line number.
                             If ワーク有(JISYFDW2(2, i行), "保険者マスタ", "HCD", "SEL=1") Then

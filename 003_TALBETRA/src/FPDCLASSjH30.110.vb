@@ -42,10 +42,10 @@ Partial Public Class FPDCLASSjH30
 
                     TC = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     H = "00"
-                    ' CHKKEY is the year, six zeros, the raw TC, the raw HCD and "00". For
-                    ' example, 2030, "13" and "123" give "20300000001312300". The key keeps the
-                    ' HCD text as given, unpadded, unlike the HCD column.
-                    DI = Date.Parse(brk_NENDO).ToString("yyyy") + "000000" + TC + JISYFDW2(2, i) + Integer.Parse(H).ToString("00")
+                    ' CHKKEY is the year, six zeros, the raw TC, the HCD as three digits and "00".
+                    ' For example, 2030, "13" and "123" give "20300000001312300". The HCD part is
+                    ' padded like the HCD column.
+                    DI = Date.Parse(brk_NENDO).ToString("yyyy") + "000000" + TC + Val(JISYFDW2(2, i)).ToString("000") + Integer.Parse(H).ToString("00")
 
 
                     '照会情報用マスタの医療保険者マスタに該当データが存在すれば

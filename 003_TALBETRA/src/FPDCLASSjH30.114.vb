@@ -49,7 +49,7 @@ Partial Public Class FPDCLASSjH30
                     If (JISYFDW2(7, L0001) = "Y07016F" And JISYFDW2(3, L0001) = "07") And (WW_NENDO >= g開始年度 And WW_NENDO <= g終了年度) Then
                         WW_調定年度 = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                         WW_調定回数 = ｵｰﾀﾞｰ
-                        W_J0001 = Date.Parse(WW_NENDO).ToString("yyyy") + "0" + "0" + "0" + "0" + "0" + "0" + WW_調定年度 + JISYFDW2(2, L0001) + Integer.Parse(WW_調定回数).ToString("00")
+                        W_J0001 = Date.Parse(WW_NENDO).ToString("yyyy") + "0" + "0" + "0" + "0" + "0" + "0" + WW_調定年度 + Val(JISYFDW2(2, L0001)).ToString("000") + Integer.Parse(WW_調定回数).ToString("00")
                         '保険者から健保数取得
                         If ワーク有(JISYFDW2(2, L0001), "保険者マスタ", "HCD", "SEL=1") = True Then
                             グループ = New String() {JISYFDW2(8, L0001), JISYFDW2(9, L0001), JISYFDW2(10, L0001), JISYFDW2(11, L0001), JISYFDW2(12, L0001), JISYFDW2(13, L0001), JISYFDW2(14, L0001), JISYFDW2(15, L0001), JISYFDW2(16, L0001), JISYFDW2(17, L0001),

@@ -32,11 +32,11 @@ Partial Public Class FPDCLASSjH30
                         Dim sDiv As String = CStr(JYG)
                         Dim sKbn As String = g区分
                         ' The check key is the four-digit year, six zeros, the prefecture code as
-                        ' passed, the insurer code as read and the two-digit division. For example
-                        ' "2025" + "000000" + "13" + "001" + "16" gives "20250000001300116". These
-                        ' codes are not padded here, unlike TCD and HCD, so "1" and "01" give
+                        ' passed, the insurer code as three digits and the two-digit division. For example
+                        ' "2025" + "000000" + "13" + "001" + "16" gives "20250000001300116". The
+                        ' prefecture code is not padded here, unlike TCD, so "1" and "01" give
                         ' different keys.
-                        Dim sChkKey As String = DateTime.Parse(vNendo).ToString("yyyy") + "000000" + sTcd + JISYFDW2(2, IX) + Integer.Parse(sDiv).ToString("00")
+                        Dim sChkKey As String = DateTime.Parse(vNendo).ToString("yyyy") + "000000" + sTcd + Val(JISYFDW2(2, IX)).ToString("000") + Integer.Parse(sDiv).ToString("00")
                         ' An insurer is skipped when ワーク有 returns False for its code against
                         ' 保険者マスタ with SEL=1.
                         If ワーク有(JISYFDW2(2, IX), "保険者マスタ", "HCD", "SEL=1") Then

@@ -56,7 +56,7 @@ Partial Public Class FPDCLASSjH30
                         Dim rEcord32Data() As String
                         Dim rEcord33Data() As String
                         '取得
-                        Dim strkey As String = System.DateTime.Parse(strnen).ToString("yyyy") + "000000" + str県番号 + JISYFDW2(2, cnt年) + Integer.Parse(str月).ToString("00")
+                        Dim strkey As String = System.DateTime.Parse(strnen).ToString("yyyy") + "000000" + str県番号 + Val(JISYFDW2(2, cnt年)).ToString("000") + Integer.Parse(str月).ToString("00")
                         '保険者マスタ(NO)の登録が無い？。
                         If ワーク有(JISYFDW2(2, cnt年), "保険者マスタ", "HCD", "SEL=1") = True Then
 

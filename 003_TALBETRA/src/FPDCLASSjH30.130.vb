@@ -33,9 +33,9 @@ Partial Public Class FPDCLASSjH30
                     Dim wTCD As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     Dim wDIV As String = "00"
                     ' The key is the 4-digit year, six zeros, the prefecture code as passed, the
-                    ' insurer code as stored, and "00". For year 2018, prefecture "13" and insurer
+                    ' insurer code as three digits, and "00". For year 2018, prefecture "13" and insurer
                     ' "001", it is "20180000001300100".
-                    Dim wCHKKEY As String = Date.Parse(wNendo).ToString("yyyy") + "000000" + wTCD + JISYFDW2(2, cnt) + Integer.Parse(wDIV).ToString("00")
+                    Dim wCHKKEY As String = Date.Parse(wNendo).ToString("yyyy") + "000000" + wTCD + Val(JISYFDW2(2, cnt)).ToString("000") + Integer.Parse(wDIV).ToString("00")
 
                     ' A row is written only when ワーク有 returns True for this insurer code against
                     ' 保険者マスタ with SEL=1.

@@ -64,11 +64,11 @@ Partial Public Class FPDCLASSjH30
                         年度範囲 = DateTime.Parse(年度).ToString("yyyy") & "000000"
                         ' CHKKEY is the only column the UPDATE matches on, so it alone decides
                         ' whether a row is overwritten or a new one is inserted. Its parts are the
-                        ' year plus six zeros, the parameter as passed, field 2 as stored, and the
-                        ' category in two digits. Year 2018 with "13", "001" and 46 gives
-                        ' "20180000001300146". Unlike TCD and HCD, these parts are not padded, so
-                        ' "13" and "013" give different keys.
-                        chkkey = 年度範囲 & 取得区分 & JISYFDW2(2, i) & Integer.Parse(件数).ToString("00")
+                        ' year plus six zeros, the parameter as passed, field 2 as three digits, and
+                        ' the category in two digits. Year 2018 with "13", "001" and 46 gives
+                        ' "20180000001300146". Unlike TCD, the parameter is not padded, so "13" and
+                        ' "013" give different keys.
+                        chkkey = 年度範囲 & 取得区分 & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(件数).ToString("00")
 
                         ' A row is written only when ワーク有 returns True for its HCD against 保険者マスタ
                         ' with SEL=1. For any other row nothing is updated or inserted.

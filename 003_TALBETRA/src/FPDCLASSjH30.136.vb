@@ -39,7 +39,7 @@ Partial Public Class FPDCLASSjH30
                     '開始年月日
                     Dim ﾃﾞｰﾀ開始Ymd As String = DateTime.Parse(NENDO).ToString("yyyy")
                     Dim o0101ID_Key As String = ﾃﾞｰﾀ開始Ymd & "000000"
-                    Dim WW01 As String = Ws_1 & JISYFDW2(2, I) & Integer.Parse(Ws_2).ToString("00")
+                    Dim WW01 As String = Ws_1 & Val(JISYFDW2(2, I)).ToString("000") & Integer.Parse(Ws_2).ToString("00")
                     Dim CHKKEY As String = o0101ID_Key & WW01
 
                     '親テーブル（保険者）があるか確認

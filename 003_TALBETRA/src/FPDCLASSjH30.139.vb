@@ -54,10 +54,10 @@ Partial Public Class FPDCLASSjH30
                     Dim pDiv As String = "00"
                     Dim pKbn As String = g区分
 
-                    ' The key is year, six zeros, prefecture, raw HCD and DIV. For example, 2018,
-                    ' "13", "005" and "00" give "20180000001300500". HCD is used as stored here,
-                    ' while the HCD column is written zero-padded.
-                    Dim pCheck As String = Date.Parse(Dt年度見出付与).ToString("yyyy") + "000000" + pTcd + JISYFDW2(2, iLoop) + Integer.Parse(pDiv).ToString("00")
+                    ' The key is year, six zeros, prefecture, HCD and DIV. For example, 2018,
+                    ' "13", "005" and "00" give "20180000001300500". HCD is zero-padded here as in
+                    ' the HCD column.
+                    Dim pCheck As String = Date.Parse(Dt年度見出付与).ToString("yyyy") + "000000" + pTcd + Val(JISYFDW2(2, iLoop)).ToString("000") + Integer.Parse(pDiv).ToString("00")
 
                     ' Rows for which ワーク有 returns False are skipped with nothing written.
                     If ワーク有(JISYFDW2(2, iLoop), "保険者マスタ", "HCD", "SEL=1") = True Then

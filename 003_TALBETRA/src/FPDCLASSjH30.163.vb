@@ -84,9 +84,9 @@ Partial Public Class FPDCLASSjH30
 
                     ' For a 2018 date, prefecture "13" and field 2 "005", the key is "2018" &
                     ' "000000" & "13" & "005" & "00" = "20180000001300500". Field 2 enters the key
-                    ' as given, while the HCD column gets it padded to three digits. So "5" and
-                    ' "005" give different keys for the same HCD value.
-                    JCHKKEY = DateTime.Parse(対象年度).ToString("yyyy") + "000000" + 於_CITY + JISYFDW2(2, ix1) + Integer.Parse(於_HCD).ToString("00")
+                    ' padded to three digits, as in the HCD column. So "5" and "005" give the same
+                    ' key.
+                    JCHKKEY = DateTime.Parse(対象年度).ToString("yyyy") + "000000" + 於_CITY + Val(JISYFDW2(2, ix1)).ToString("000") + Integer.Parse(於_HCD).ToString("00")
 
                     ' Only when ワーク有 returns True for this HCD with "SEL=1" is anything written.
                     ' Other rows are skipped with no error and no count.

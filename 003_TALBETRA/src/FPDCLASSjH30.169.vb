@@ -130,13 +130,13 @@ Partial Public Class FPDCLASSjH30
                     wkTUKI = "00" '年間合計
 
                     ' Update key is the four-digit year, six zeros, the prefecture number, the
-                    ' insurer code as read from field 2, and month "00". For year 2018, prefecture
-                    ' "13" and insurer "001" it gives "20180000001300100". The insurer part is the
-                    ' raw field, not the three-digit form written to HCD, so a code read as "1"
-                    ' gives a different key from one read as "001". 収録年度 must parse back in the
+                    ' insurer code from field 2 as three digits, and month "00". For year 2018,
+                    ' prefecture "13" and insurer "001" it gives "20180000001300100". The insurer
+                    ' part is the three-digit form written to HCD, so a code read as "1" gives the
+                    ' same key as one read as "001". 収録年度 must parse back in the
                     ' same culture that produced it.
                     mptchkkey = DateTime.Parse(収録年度).ToString("yyyy") & "000000" _
-                                     & wkTCD & JISYFDW2(2, i) & Integer.Parse(wkTUKI).ToString("00")
+                                     & wkTCD & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(wkTUKI).ToString("00")
 
                     ' When this check against 保険者マスタ fails, the record is skipped. No row is
                     ' written and no error is raised.

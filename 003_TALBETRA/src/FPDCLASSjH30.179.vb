@@ -70,7 +70,7 @@ Partial Public Class FPDCLASSjH30
                         月 = "000000"
                         都道府県番号 = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                         事業種別名 = DIV区分
-                        ＣＨＫＫＥＹ = DateTime.Parse(年度).ToString("yyyy") & 月 & 都道府県番号 & JISYFDW2(2, i) & Integer.Parse(事業種別名).ToString("00")
+                        ＣＨＫＫＥＹ = DateTime.Parse(年度).ToString("yyyy") & 月 & 都道府県番号 & Val(JISYFDW2(2, i)).ToString("000") & Integer.Parse(事業種別名).ToString("00")
 
                         '内容のセット
                         If ワーク有(JISYFDW2(2, i), "保険者マスタ", "HCD", "SEL=1") Then

@@ -62,11 +62,11 @@ Partial Public Class FPDCLASSjH30
                         ' DIV is always "00", because the Parse and format round trip leaves it
                         ' unchanged.
                         Dim wDIV As String = "00"
-                        ' The key is the year, six zeros, the prefecture number, the raw HCD text
-                        ' from column 2, then DIV. Example: year 2018, prefecture "13" and HCD
-                        ' "005" give "20180000001300500". HCD is not padded here, so "5" and "005"
-                        ' produce different keys.
-                        Dim wCHKKEY As String = Date.Parse(wNENDO).ToString("yyyy") + "000000" + wTCD + JISYFDW2(2, row1) + Integer.Parse(wDIV).ToString("00")
+                        ' The key is the year, six zeros, the prefecture number, the HCD from
+                        ' column 2 as three digits, then DIV. Example: year 2018, prefecture "13"
+                        ' and HCD "005" give "20180000001300500". "5" and "005" produce the same
+                        ' key.
+                        Dim wCHKKEY As String = Date.Parse(wNENDO).ToString("yyyy") + "000000" + wTCD + Val(JISYFDW2(2, row1)).ToString("000") + Integer.Parse(wDIV).ToString("00")
 
                         '表示対象者のとき
                         If ワーク有(JISYFDW2(2, row1), "保険者マスタ", "HCD", "SEL=1") = True Then

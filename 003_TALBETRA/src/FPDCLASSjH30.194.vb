@@ -37,7 +37,7 @@ Partial Public Class FPDCLASSjH30
                             Dim FTTDBF As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ           '都道府県番号（ＪＩＳコード）
                             Dim K事業 As String = I                     '事業区分
                             Dim K適用 As String = g区分                  '適用区分
-                            Dim FCHKKEY As String = DateTime.Parse(NenDo2).ToString("yyyy") + "000000" + FTTDBF + JISYFDW2(2, J) + Integer.Parse(K事業).ToString("00")
+                            Dim FCHKKEY As String = DateTime.Parse(NenDo2).ToString("yyyy") + "000000" + FTTDBF + Val(JISYFDW2(2, J)).ToString("000") + Integer.Parse(K事業).ToString("00")
 
                             If ワーク有(JISYFDW2(2, J), "保険者マスタ", "HCD", "SEL=1") Then
                                 '施設サービス費請求額(個表）（国保）

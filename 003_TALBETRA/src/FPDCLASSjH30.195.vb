@@ -81,12 +81,11 @@ Partial Public Class FPDCLASSjH30
                         ' "2021000000".
                         d実施年月日 = DateTime.Parse(dｗ年度).ToString("yyyy") & "000000"
                         ' This is the row key for the update. It joins the year text, the
-                        ' prefecture code as passed, the raw HCD text from row 2, and the category
-                        ' as two digits. For year 2021, prefecture "13", HCD "001" and category
-                        ' 19, the key is "20210000001300119". The key uses the raw prefecture and
-                        ' HCD text, while the TCD and HCD columns store normalized numbers. So "1"
-                        ' and "001" give different keys for the same insurer.
-                        dCHKKEY = d実施年月日 + dﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & JISYFDW2(2, ip) & Integer.Parse(dDIV).ToString("00")
+                        ' prefecture code as passed, the HCD from row 2 as three digits, and the
+                        ' category as two digits. For year 2021, prefecture "13", HCD "001" and
+                        ' category 19, the key is "20210000001300119". The HCD part is padded like
+                        ' the HCD column, so "1" and "001" give the same key.
+                        dCHKKEY = d実施年月日 + dﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & Val(JISYFDW2(2, ip)).ToString("000") & Integer.Parse(dDIV).ToString("00")
                         ''***共通変換***''
                         If ワーク有(JISYFDW2(2, ip), "保険者マスタ", "HCD", "SEL=1") = True Then
                             ' Rows 8 to 87 of the current column, 80 values in all, become dDT1

@@ -62,11 +62,10 @@ Partial Public Class FPDCLASSjH30
                     DIV = "00"
                     Dim CHKKEY As String
                     ' The key is the four-digit year, six zeros, the prefecture number as passed
-                    ' in, the raw insurer text from column 2, and "00". Example: year 2017,
-                    ' prefecture "13", insurer "05" gives "2017000000130500". The insurer part is
-                    ' not padded here, while the HCD column is. So "5" and "005" give different
-                    ' keys for the same stored HCD.
-                    CHKKEY = DateTime.Parse(dateSTR).ToString("yyyy") + "000000" + TCD + JISYFDW2(2, x1) + Integer.Parse(DIV).ToString("00")
+                    ' in, the insurer from column 2 as three digits, and "00". Example: year 2017,
+                    ' prefecture "13", insurer "05" gives "20170000001300500". The insurer part is
+                    ' padded like the HCD column, so "5" and "005" give the same key.
+                    CHKKEY = DateTime.Parse(dateSTR).ToString("yyyy") + "000000" + TCD + Val(JISYFDW2(2, x1)).ToString("000") + Integer.Parse(DIV).ToString("00")
 
                     ' JD1 is read at indexes 0 to 36 and JD2 at 0 to 38. A shorter array, or a
                     ' lookup that returns Nothing, throws. The Catch below rethrows it, which

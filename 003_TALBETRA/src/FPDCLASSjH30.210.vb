@@ -71,12 +71,10 @@ Partial Public Class FPDCLASSjH30
                 If JISYFDW2(7, RCcnt) = "Y0801" And JISYFDW2(3, RCcnt) = "01" And sDate >= g開始年度 And sDate <= g終了年度 Then
                     sTCD = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     sHCD = "00"
-                    ' The key is the four-digit year, six zeros, the raw gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ text, the
-                    ' raw column 2 text and "00". For 2018, "13" and "005" it is
-                    ' "20180000001300500". The pieces are used exactly as written, so "5" and
-                    ' "005" in column 2 give different keys, while the HCD column stores both as
-                    ' 5.
-                    sCHKKEY = Date.Parse(sDate).ToString("yyyy") + "000000" + sTCD + JISYFDW2(2, RCcnt) + Integer.Parse(sHCD).ToString("00")
+                    ' The key is the four-digit year, six zeros, the raw gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ text, column
+                    ' 2 as three digits and "00". For 2018, "13" and "005" it is
+                    ' "20180000001300500". "5" and "005" in column 2 give the same key.
+                    sCHKKEY = Date.Parse(sDate).ToString("yyyy") + "000000" + sTCD + Val(JISYFDW2(2, RCcnt)).ToString("000") + Integer.Parse(sHCD).ToString("00")
 
                     ' The record is built only when ワーク有 returns True for column 2 against 保険者マスタ
                     ' with SEL=1. Otherwise nothing is written for this row.

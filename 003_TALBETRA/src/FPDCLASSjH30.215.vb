@@ -54,7 +54,7 @@ Partial Public Class FPDCLASSjH30
 
                         'CHKKEY
                         'w年度(年) + 6桁ゼロ + wTCD + JISYFDW2(2, ix)(HCD) + 00(wSUB)
-                        Dim wCHKKEY As String = wNENDO & wTCD & JISYFDW2(2, ix) & Integer.Parse(wSUB).ToString("00")
+                        Dim wCHKKEY As String = wNENDO & wTCD & Val(JISYFDW2(2, ix)).ToString("000") & Integer.Parse(wSUB).ToString("00")
 
                         ' Records whose insurer fails this check are skipped for every category.
                         If ワーク有(JISYFDW2(2, ix), "保険者マスタ", "HCD", "SEL=1") Then

@@ -62,11 +62,9 @@ Partial Public Class FPDCLASSjH30
                     WK_C1 = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     DIV = "00"
                     ' CHKKEY is the 4-digit year, then "000000", then the prefecture argument
-                    ' and the raw HCD text as given, then "00". For example, 2017 with "13"
-                    ' and "005" gives "20170000001300500". The TCD and HCD columns are
-                    ' normalised with Val, but this key is not, so "5" and "005" produce
-                    ' different keys.
-                    sect = (Date.Parse(WK日付).ToString("yyyy") + "000000" + WK_C1 + JISYFDW2(2, LLL) + Integer.Parse(DIV).ToString("00")).Replace("'", "''")
+                    ' and the HCD as three digits, then "00". For example, 2017 with "13"
+                    ' and "005" gives "20170000001300500". "5" and "005" produce the same key.
+                    sect = (Date.Parse(WK日付).ToString("yyyy") + "000000" + WK_C1 + Val(JISYFDW2(2, LLL)).ToString("000") + Integer.Parse(DIV).ToString("00")).Replace("'", "''")
                     ' A record whose HCD fails this check against 保険者マスタ with SEL=1 is skipped
                     ' without any write.
                     If ワーク有(JISYFDW2(2, LLL), "保険者マスタ", "HCD", "SEL=1") = True Then

@@ -51,7 +51,7 @@ Partial Public Class FPDCLASSjH30
                         ' example, year 2018, prefecture "13", insurer "001" and division 46 give
                         ' "20180000001300146". The UPDATE finds the row by this key alone, so any
                         ' change here orphans existing rows.
-                        Dim heChkey = Date.Parse(w日付).ToString("yyyy") + "000000" + heTCD + JISYFDW2(2, ix) + Integer.Parse(heDiv).ToString("00")
+                        Dim heChkey = Date.Parse(w日付).ToString("yyyy") + "000000" + heTCD + Val(JISYFDW2(2, ix)).ToString("000") + Integer.Parse(heDiv).ToString("00")
 
                         ' Only insurers that ワーク有 reports in 保険者マスタ with SEL=1 are written. Other
                         ' insurers are skipped for every division.

@@ -49,10 +49,10 @@ Partial Public Class FPDCLASSjH30
                     Dim 都道府県番号 = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     Dim CHKDIV = 1
 
-                    ' Key is year, six zeros, prefecture, insurer code from column 2 as loaded,
-                    ' then DIV as two digits. Year 2018, prefecture "13" and insurer "5" give
-                    ' "201800000013501". The insurer code here is not padded the way HCD is.
-                    Dim CHKKEY = DateTime.Parse(年度8).ToString("yyyy") + "000000" + 都道府県番号 + JISYFDW2(2, ix) + Int32.Parse(CHKDIV).ToString("00")
+                    ' Key is year, six zeros, prefecture, insurer code from column 2 as three
+                    ' digits, then DIV as two digits. Year 2018, prefecture "13" and insurer "5"
+                    ' give "20180000001300501". The insurer code is padded the way HCD is.
+                    Dim CHKKEY = DateTime.Parse(年度8).ToString("yyyy") + "000000" + 都道府県番号 + Val(JISYFDW2(2, ix)).ToString("000") + Int32.Parse(CHKDIV).ToString("00")
                     ' Quotes are doubled because the key contains loaded text inside a SQL
                     ' literal.
                     Dim CHKKEYSQL As String = CHKKEY.Replace("'", "''")

@@ -59,7 +59,7 @@ Partial Public Class FPDCLASSjH30
                         ' suffix is why the seven passes write seven separate rows per insurer and
                         ' year.
                         gCHKKEY = Date.Parse(d集計単位).ToString("yyyy") + "000000" + gトドウフケンバンゴウ _
-                                    + JISYFDW2(2, cnt3) + Integer.Parse(gDIV).ToString("00")
+                                    + Val(JISYFDW2(2, cnt3)).ToString("000") + Integer.Parse(gDIV).ToString("00")
 
                         ' A row is written only when ワーク有 returns True for the column 2 insurer
                         ' code against 保険者マスタ/HCD with SEL=1.

@@ -58,7 +58,7 @@ Partial Public Class FPDCLASSjH30
                     sKEY = System.DateTime.Parse(sNENDO).ToString("yyyy") _
                          & "000000" _
                          & ﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ _
-                         & JISYFDW2(2, i) _
+                         & Val(JISYFDW2(2, i)).ToString("000") _
                          & Integer.Parse(ﾒｲｻｲ番号).ToString("00")
 
                     '変数へ'2015/07/16

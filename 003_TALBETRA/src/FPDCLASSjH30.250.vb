@@ -62,7 +62,7 @@ Partial Public Class FPDCLASSjH30
 
                         Dim dTCD As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                         Dim dDIV As String = jidv
-                        Dim cCHKKEY As String = Date.Parse(dNendo).ToString("yyyy") + "000000" + dTCD + JISYFDW2(2, ii) + Integer.Parse(dDIV).ToString("00")
+                        Dim cCHKKEY As String = Date.Parse(dNendo).ToString("yyyy") + "000000" + dTCD + Val(JISYFDW2(2, ii)).ToString("000") + Integer.Parse(dDIV).ToString("00")
                         Dim dATAI As String
 
                         If ワーク有(JISYFDW2(2, ii), "保険者マスタ", "HCD", "SEL=1") Then

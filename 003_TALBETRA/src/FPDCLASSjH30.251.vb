@@ -69,7 +69,7 @@ Partial Public Class FPDCLASSjH30
                         wkDIV = wk年代
 
                         'CHKKEY
-                        wkCHKKEY = Date.Parse(wkYMD).ToString("yyyy") + "000000" + wkHCD + JISYFDW2(2, GYO_IDX) + Integer.Parse(wkDIV).ToString("00")
+                        wkCHKKEY = Date.Parse(wkYMD).ToString("yyyy") + "000000" + wkHCD + Val(JISYFDW2(2, GYO_IDX)).ToString("000") + Integer.Parse(wkDIV).ToString("00")
 
 
                         'JISY09F41(保健指導事業状況集計表)に一行目として展開

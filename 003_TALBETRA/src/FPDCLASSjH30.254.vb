@@ -24,7 +24,7 @@ Partial Public Class FPDCLASSjH30
 
                     Dim TCD As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     Dim DIV As String = "00"
-                    Dim CHKKEY As String = DateTime.Parse(nendo).ToString("yyyy") + "000000" + TCD + JISYFDW2(2, i) + (Int32.Parse(DIV).ToString("00"))
+                    Dim CHKKEY As String = DateTime.Parse(nendo).ToString("yyyy") + "000000" + TCD + Val(JISYFDW2(2, i)).ToString("000") + (Int32.Parse(DIV).ToString("00"))
 
                     If ワーク有(JISYFDW2(2, i), "保険者マスタ", "HCD", "SEL=1") Then
                         Dim CS() As String = ワーク参照1("JISYFDW2", "DATA[]", "様式=Y0804F AND REC=02 AND NENDO=" & JISYFDW2(0, i) & " AND TCD=" & JISYFDW2(1, i) & " AND HCD=" & JISYFDW2(2, i), i + 1)

@@ -48,10 +48,9 @@ Partial Public Class FPDCLASSjH30
                     wTCD = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     wHCD = "00"
                     ' The key is the four-digit year, six zeros, the prefecture code, insurer
-                    ' column 2 as written, and "00". For example, 2018, "13" and "123" give
-                    ' "20180000001312300". It is built from the raw column text, not the
-                    ' three-digit HCD written below.
-                    wCHKKEY = DateTime.Parse(wNENDO).ToString("yyyy") + "000000" + wTCD + JISYFDW2(2, i) + Integer.Parse(wHCD).ToString("00")
+                    ' column 2 as three digits, and "00". For example, 2018, "13" and "123" give
+                    ' "20180000001312300", padded like the HCD written below.
+                    wCHKKEY = DateTime.Parse(wNENDO).ToString("yyyy") + "000000" + wTCD + Val(JISYFDW2(2, i)).ToString("000") + Integer.Parse(wHCD).ToString("00")
 
                     ' A row is written only if ワーク有 returns True for its insurer code against
                     ' 保険者マスタ, filtered to this prefecture with SEL=1.

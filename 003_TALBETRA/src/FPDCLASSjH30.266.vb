@@ -43,7 +43,7 @@ Partial Public Class FPDCLASSjH30
                     Dim チェックキー3 As String
                     チェックキー1 = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     チェックキー2 = "00"
-                    チェックキー3 = Date.Parse(AID_RESULT).ToString("yyyy") + "000000" + チェックキー1 + JISYFDW2(2, ix) + Integer.Parse(チェックキー2).ToString("00")
+                    チェックキー3 = Date.Parse(AID_RESULT).ToString("yyyy") + "000000" + チェックキー1 + Val(JISYFDW2(2, ix)).ToString("000") + Integer.Parse(チェックキー2).ToString("00")
 
                     ' An insurer that fails the ワーク有 check against 保険者マスタ for this prefecture with
                     ' SEL=1 is skipped without error.

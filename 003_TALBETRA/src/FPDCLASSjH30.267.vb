@@ -52,11 +52,10 @@ Partial Public Class FPDCLASSjH30
                     ' the DIV column is written as 00 to match.
                     wDIV = "00"
                     ' The key is built from the four-digit year, "0000", "00", the prefecture
-                    ' number, the insurer code as it stands in the work row, and DIV as two
-                    ' digits. Year 2018, prefecture "13" and insurer "001" give
-                    ' "20180000001300100". The insurer part is raw text, so "1" and "001" make
-                    ' different keys even though both are written to HCD as 001.
-                    wCHKKEY = DateTime.Parse(WK開始年度).ToString("yyyy") + "0000" + "00" + w市町村 + JISYFDW2(2, x) + Integer.Parse(wDIV).ToString("00")
+                    ' number, the insurer code as three digits, and DIV as two digits. Year 2018,
+                    ' prefecture "13" and insurer "001" give "20180000001300100". "1" and "001"
+                    ' make the same key, as both are written to HCD as 001.
+                    wCHKKEY = DateTime.Parse(WK開始年度).ToString("yyyy") + "0000" + "00" + w市町村 + Val(JISYFDW2(2, x)).ToString("000") + Integer.Parse(wDIV).ToString("00")
                     '保険者マスタのSELが1の場合(非表示の対象外)
                     If ワーク有(JISYFDW2(2, x), "保険者マスタ", "HCD", "TCD=" + gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ + " And SEL=1") = True Then
                         Dim wJISKT221() As String

@@ -61,10 +61,8 @@ Partial Public Class FPDCLASSjH30
                 Dim CHKKEY As String
                 ' The key is four-digit year + "000000" + TCD + insurer code + "00". For example,
                 ' year 2018, TCD "13" and insurer "005" give "20180000001300500". The insurer code
-                ' goes in exactly as stored in column 2, unpadded, while the HCD column is
-                ' zero-padded. The UPDATE finds an earlier row only when column 2 holds the same
-                ' text as on that earlier run.
-                CHKKEY = DateTime.Parse(nendo).ToString("yyyy") + "000000" + TCD + JISYFDW2(2, i) + Integer.Parse(DIV).ToString("00")
+                ' from column 2 is zero-padded to three digits, as in the HCD column.
+                CHKKEY = DateTime.Parse(nendo).ToString("yyyy") + "000000" + TCD + Val(JISYFDW2(2, i)).ToString("000") + Integer.Parse(DIV).ToString("00")
 
                 ' The code cells must not be Nothing, because .Trim is called on them unguarded
                 ' and a Nothing value throws NullReferenceException. An empty string is accepted

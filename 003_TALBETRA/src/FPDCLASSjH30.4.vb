@@ -44,7 +44,7 @@ Partial Public Class FPDCLASSjH30
                     ｔと都道府県番号 = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     ｈ保険者番号 = "00"
 
-                    ﾁｪｯｸｷｰ = Date.Parse(w日付).ToString("yyyy") + "000000" + ｔと都道府県番号 + JISK042BW1(2, i) + (Integer.Parse(ｈ保険者番号).ToString("00"))
+                    ﾁｪｯｸｷｰ = Date.Parse(w日付).ToString("yyyy") + "000000" + ｔと都道府県番号 + Val(JISK042BW1(2, i)).ToString("000") + (Integer.Parse(ｈ保険者番号).ToString("00"))
 
                     '2024.09.11 当該マスタの同一年度、同一TCD、同一HCDが存在する場合、UPDATE文を実行する
                     If ワーク有(JISK042BW1(2, i), "保険者マスタ", "HCD", "TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And SEL=1") Then

@@ -34,7 +34,7 @@ Partial Public Class FPDCLASSjH30
                     Dim g都道府県コード As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     Dim gDIV As String = 3
                     Dim g開始時刻 As String = Date.Parse(gNENDO).ToString("yyyy") & "000000" _
-                        & g都道府県コード & JISYFDW2(2, I) & Integer.Parse(gDIV).ToString("00")
+                        & g都道府県コード & Val(JISYFDW2(2, I)).ToString("000") & Integer.Parse(gDIV).ToString("00")
                     Dim hoken分類 As String = JISYFDW2(10, I)       '"事業名略称"
                     Dim hoken分類1 As String = JISYFDW2(14, I)      '"事業名略称1"
                     Dim hoken分類2 As String = JISYFDW2(18, I)      '"事業名略称2"

@@ -43,7 +43,7 @@ Partial Public Class FPDCLASSjH30
                     CHKKEY = Date.Parse(NENDO).ToString("yyyy") _
                                            & "000000" _
                                            & TCD _
-                                           & JISYFDW2(2, II) _
+                                           & Val(JISYFDW2(2, II)).ToString("000") _
                                            & Integer.Parse(DIV).ToString("00")
                     ' Only rows that pass this check are written. The check is made against the
                     ' insurer master's HCD, filtered on this prefecture and SEL=1. Other rows are

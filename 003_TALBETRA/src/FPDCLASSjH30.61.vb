@@ -35,7 +35,7 @@ Partial Public Class FPDCLASSjH30
 
                 Dim wTDFK As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
 
-                Dim CHKKEY As String = Date.Parse(wNENDO20).ToString("yyyy") + "000000" + wTDFK + JISYFDW2(2, i) + gDIV.ToString("00")
+                Dim CHKKEY As String = Date.Parse(wNENDO20).ToString("yyyy") + "000000" + wTDFK + Val(JISYFDW2(2, i)).ToString("000") + gDIV.ToString("00")
 
                 If Not ワーク有(JISYFDW2(2, i), "保険者マスタ", "HCD", "TCD=" + gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ + " And SEL=1") Then
                     Continue For

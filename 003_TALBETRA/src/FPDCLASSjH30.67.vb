@@ -31,7 +31,7 @@ Partial Public Class FPDCLASSjH30
                     Dim Gtcd As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     Dim Ghcd As String = 1
                     Const Gdiv As Integer = 1
-                    Dim wkey As String = Date.Parse(str2).ToString("yyyy") + "000000" + Gtcd + JISYFDW2(2, r) + Integer.Parse(Ghcd).ToString("00")
+                    Dim wkey As String = Date.Parse(str2).ToString("yyyy") + "000000" + Gtcd + Val(JISYFDW2(2, r)).ToString("000") + Integer.Parse(Ghcd).ToString("00")
                     Dim g介護給付費算定に係る体制等状況一覧表_事業所数１ As String = JISYFDW2(10, r)
                     Dim g介護給付費算定に係る体制等状況一覧表_事業所数２ As String = JISYFDW2(14, r)
                     Dim g介護給付費算定に係る体制等状況一覧表_事業所数３ As String = JISYFDW2(18, r)

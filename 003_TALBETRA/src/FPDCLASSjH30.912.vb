@@ -134,11 +134,11 @@ Partial Public Class FPDCLASSjH30
                     ' the end of the key.
                     Dim div As String = "02"
 
-                    ' The key is year, six zeros, the region code passed in, the raw insurer text
-                    ' from column 2, then "02". For year 2018, region "13" and insurer "123" it is
-                    ' "20180000001312302". The insurer part uses the raw text while the HCD column
-                    ' gets a padded number, so "7" and "007" in column 2 give two different keys.
-                    Dim chkkey As String = nd + "000000" + tcd + JISYFDW2(2, i) + Integer.Parse(div).ToString("00")
+                    ' The key is year, six zeros, the region code passed in, the insurer from
+                    ' column 2 as three digits, then "02". For year 2018, region "13" and insurer
+                    ' "123" it is "20180000001312302". The insurer part is padded like the HCD
+                    ' column, so "7" and "007" in column 2 give the same key.
+                    Dim chkkey As String = nd + "000000" + tcd + Val(JISYFDW2(2, i)).ToString("000") + Integer.Parse(div).ToString("00")
                     ' Only insurers listed for this region with SEL=1 in the insurer master are
                     ' copied, and the others are skipped without error. The master filter uses the
                     ' region passed in, while the lookups below use the row's own region from

@@ -52,10 +52,10 @@ Partial Public Class FPDCLASSjH30
                     t_TCD = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     t_DIV = "01" '国保DIVは存在しない。
                     ' Key layout is year + "000000" + prefecture code as passed + insurer code
-                    ' as in column 2 + DIV. For example 2018, "13", "005" and 1 give
-                    ' "20180000001300501". The raw text is used here, not the Val forms
-                    ' written to TCD and HCD, so "13" and "013" make different keys.
-                    t_Key = Date.Parse(WW_NENDO).ToString("yyyy") + "000000" + t_TCD + JISYFDW2(2, WW_NUM) + Integer.Parse(t_DIV).ToString("00")
+                    ' from column 2 as three digits + DIV. For example 2018, "13", "005" and 1
+                    ' give "20180000001300501". The prefecture is the raw text, not the Val form
+                    ' written to TCD, so "13" and "013" make different keys.
+                    t_Key = Date.Parse(WW_NENDO).ToString("yyyy") + "000000" + t_TCD + Val(JISYFDW2(2, WW_NUM)).ToString("000") + Integer.Parse(t_DIV).ToString("00")
 
                     ' A row is written only when ワーク有 returns True for this insurer against
                     ' 保険者マスタ, filtered by prefecture and SEL=1.

@@ -42,7 +42,7 @@ Partial Public Class FPDCLASSjH30
                         If JISYFDW2(7, I) = "Y07011FZ" And JISYFDW2(3, I) = "01" And 年度 >= g開始年度 And 年度 <= g終了年度 Then
                             Dim 都道府県番号 As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                             Dim DIV As String = CStr(DIVNO)
-                            Dim CHKKEY As String = Date.Parse(年度).ToString("yyyy") + "000000" + 都道府県番号 + JISYFDW2(2, I) + Integer.Parse(DIV).ToString("00")
+                            Dim CHKKEY As String = Date.Parse(年度).ToString("yyyy") + "000000" + 都道府県番号 + Val(JISYFDW2(2, I)).ToString("000") + Integer.Parse(DIV).ToString("00")
                             If ワーク有(JISYFDW2(2, I), "保険者マスタ", "HCD", "SEL=1") = True Then
                                 '種類データ()
                                 種類 = ワーク参照1("JISYFDW2", "DATA[]", "様式=Y07011FZ AND REC=02 AND NENDO=" + JISYFDW2(0, I) + " AND TCD=" + JISYFDW2(1, I) + " AND HCD=" + JISYFDW2(2, I), I + 1)

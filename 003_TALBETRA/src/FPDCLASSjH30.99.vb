@@ -32,7 +32,7 @@ Partial Public Class FPDCLASSjH30
                     ' this key, so changing the layout orphans existing rows and makes the code
                     ' insert duplicates.
                     Dim w結合キー As String =
-                        DateTime.Parse(NENDO).ToString("yyyy") + "000000" + w都道府県番号 + JISYFDW2(2, i) +
+                        DateTime.Parse(NENDO).ToString("yyyy") + "000000" + w都道府県番号 + Val(JISYFDW2(2, i)).ToString("000") +
                         Integer.Parse(w都道府県内管理番号).ToString("00")
                     Dim wSQL結合キー As String = w結合キー.Replace("'", "''")
                     ' Val drops leading zeros, so "01" is written as 1. A non-numeric code is

@@ -79,12 +79,10 @@ Partial Public Class FPDCLASSjH30
 
                     ' Only the year is kept; for 2018, wDATE is "2018000000".
                     wDATE = Date.Parse(b年月).ToString("yyyy") + "000000"  '日付
-                    ' CHKKEY is the key the UPDATE matches on. The prefecture and insurer codes go
-                    ' in as given, unpadded, while DIV is padded to two digits. For example, year
+                    ' CHKKEY is the key the UPDATE matches on. The prefecture code goes in as
+                    ' given, the insurer code as three digits and DIV as two. For example, year
                     ' 2018, prefecture "13", insurer "001" and DIV 46 give "20180000001300146".
-                    ' The TCD and HCD columns are padded separately, so they can differ in form
-                    ' from the parts of the key.
-                    wKEY = wDATE & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & JISYFDW2(2, r) & Integer.Parse(wDIV).ToString("00")
+                    wKEY = wDATE & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & Val(JISYFDW2(2, r)).ToString("000") & Integer.Parse(wDIV).ToString("00")
                     ' A row is written only when ワーク有 returns True for its insurer code. Otherwise
                     ' the row is skipped and no summary row is touched.
                     If ワーク有(JISYFDW2(2, r), "保険者マスタ", "HCD", "SEL=1") = True Then

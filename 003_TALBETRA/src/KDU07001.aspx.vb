@@ -44,12 +44,10 @@ Partial Public Class FPDCLASSjH30
                         Dim T1DIV As String = wDiv
                         Dim T1KBN As String = g区分
                         ' CHKKEY, together with KBN, is what finds an existing record. It is the
-                        ' four-digit year, six zeros, the prefecture number and insurer code as
-                        ' passed, then DIV in two digits. Year 2025, prefecture "13", insurer
-                        ' "001" and DIV 31 give "20250000001300131". Because the raw strings are
-                        ' used, the same insurer sent with different padding forms a different
-                        ' key.
-                        Dim T1CHKKEY As String = Date.Parse(wNENDO).ToString("yyyy") + "000000" + T1TCD + JISYFDW2(2, I1) + Int32.Parse(T1DIV).ToString("00")
+                        ' four-digit year, six zeros, the prefecture number as passed, the insurer
+                        ' code as three digits, then DIV in two digits. Year 2025, prefecture "13",
+                        ' insurer "001" and DIV 31 give "20250000001300131".
+                        Dim T1CHKKEY As String = Date.Parse(wNENDO).ToString("yyyy") + "000000" + T1TCD + Val(JISYFDW2(2, I1)).ToString("000") + Int32.Parse(T1DIV).ToString("00")
 
                         '保険者
                         If ワーク有(JISYFDW2(2, I1), "保険者マスタ", "HCD", "SEL=1") = True Then
