@@ -144,7 +144,7 @@ ByVal gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ As String) As Boolean
                         If nendoStr.Trim() <> "" And JIGNO.Trim() <> "" Then
                             ' The name is read from 附表事業名 for the same NENDO text, 区分=2 and the
                             ' trimmed code.
-                            SS = SS & ",J204001 = '" & Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & Replace(JIGNO.Trim(), "'", "''") & "'") & "'"
+                            SS = SS & ",J204001 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & Replace(JIGNO.Trim(), "'", "''") & "'"), "'", "''") & "'"
                         Else
                             SS = SS & ",J204001 = ''"
                         End If

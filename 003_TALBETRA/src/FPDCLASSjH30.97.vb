@@ -70,7 +70,7 @@ Partial Public Class FPDCLASSjH30
 
                             '事業名称
                             If wNENDO.Trim <> "" And p9001.Trim <> "" Then
-                                sql += ",J0010 = '" & Refer("附表事業名", "中名称", "NENDO='" & New_NENDO & "' AND 区分=2 AND CD='" & p9001.Trim & "'") & "'"
+                                sql += ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & New_NENDO & "' AND 区分=2 AND CD='" & p9001.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
 
                             Else
                                 sql += ",J0010 = ''"
@@ -165,7 +165,7 @@ Partial Public Class FPDCLASSjH30
 
                                 '事業名称
                                 If wNENDO.Trim <> "" And p9001.Trim <> "" Then
-                                    sql += ", '" & Refer("附表事業名", "中名称", "NENDO='" & New_NENDO & "' AND 区分=2 AND CD='" & p9001.Trim & "'") & "'"
+                                    sql += ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & New_NENDO & "' AND 区分=2 AND CD='" & p9001.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
 
                                 Else
                                     sql += ",''"
