@@ -73,6 +73,7 @@ Partial Public Class FPDCLASSjH30
                     Next
                     ' Fields 0 to 6 lose commas, quotes and semicolons; fields 8 to 23 are only
                     ' trimmed.
+                    pd1 = DJIY0701FAL(pd1, encoding)
                     JISYFDW2(0, intcnt9 + intcnt) = pd1.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(1, intcnt9 + intcnt) = pd1.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(2, intcnt9 + intcnt) = pd1.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")

@@ -295,6 +295,7 @@ Partial Public Class FPDCLASSjH30
                     ' Fields 0 to 6 lose commas, single and double quotes and semicolons. Columns
                     ' 0 to 2 are later concatenated into filter and SQL text in DJIY07016F15,
                     ' where those characters would break the statement.
+                    cbuf = DJIY0701FAL(cbuf, utf8WithoutBOM)
                     JISYFDW2(0, eNDY + sTARTY) = cbuf.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(1, eNDY + sTARTY) = cbuf.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(2, eNDY + sTARTY) = cbuf.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")

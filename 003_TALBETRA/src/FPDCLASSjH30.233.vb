@@ -326,6 +326,7 @@ Partial Public Class FPDCLASSjH30
                     Next
                     ' Fields 0 to 6 drop commas, single and double quotes and semicolons, because
                     ' fields 0 to 2 are later pasted as text into SQL and lookup conditions.
+                    sR = DJIY0701FAL(sR, sEnc)
                     JISYFDW2(0, iIns + iCnt) = sR.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(1, iIns + iCnt) = sR.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(2, iIns + iCnt) = sR.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")

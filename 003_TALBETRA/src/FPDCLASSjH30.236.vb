@@ -81,9 +81,11 @@ Partial Public Class FPDCLASSjH30
                     For j As Integer = 0 To JISYFDW2.GetLength(0) - 1
                         JISYFDW2(j, cnt + dtst_idx) = ""
                     Next
-                    ' Offsets count decoded characters, not Shift-JIS bytes. Only the header
+                    ' DJIY0701FAL pads the name field, so the character offsets match the byte
+                    ' layout. Only the header
                     ' fields in rows 0 to 6 have , ' ; and " removed; the later fields are only
                     ' trimmed.
+                    iW1 = DJIY0701FAL(iW1, w_enc)
                     JISYFDW2(0, cnt + dtst_idx) = iW1.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(1, cnt + dtst_idx) = iW1.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(2, cnt + dtst_idx) = iW1.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
@@ -250,6 +252,7 @@ Partial Public Class FPDCLASSjH30
                     For j As Integer = 0 To JISYFDW2.GetLength(0) - 1
                         JISYFDW2(j, cnt + dtst_idx) = ""
                     Next
+                    iW1 = DJIY0701FAL(iW1, w_enc)
                     JISYFDW2(0, cnt + dtst_idx) = iW1.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(1, cnt + dtst_idx) = iW1.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(2, cnt + dtst_idx) = iW1.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
@@ -406,6 +409,7 @@ Partial Public Class FPDCLASSjH30
                     For j As Integer = 0 To JISYFDW2.GetLength(0) - 1
                         JISYFDW2(j, cnt + dtst_idx) = ""
                     Next
+                    iW1 = DJIY0701FAL(iW1, w_enc)
                     JISYFDW2(0, cnt + dtst_idx) = iW1.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(1, cnt + dtst_idx) = iW1.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(2, cnt + dtst_idx) = iW1.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")

@@ -73,6 +73,7 @@ Partial Public Class FPDCLASSjH30
                     ' Header fields 0 to 6 cover characters 0 to 99 and have commas, single
                     ' quotes, semicolons and double quotes removed. Fields from 100 on are only
                     ' trimmed.
+                    sLINE = DJIY0701FAL(sLINE, sENCODE)
                     JISYFDW2(0, sW + sCOL) = sLINE.Substring(0, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(1, sW + sCOL) = sLINE.Substring(2, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(2, sW + sCOL) = sLINE.Substring(4, 3).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
@@ -221,6 +222,7 @@ Partial Public Class FPDCLASSjH30
                     For j As Integer = 0 To JISYFDW2.GetLength(0) - 1
                         JISYFDW2(j, sW + sCOL) = ""
                     Next
+                    sLINE = DJIY0701FAL(sLINE, sENCODE)
                     JISYFDW2(0, sW + sCOL) = sLINE.Substring(0, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(1, sW + sCOL) = sLINE.Substring(2, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(2, sW + sCOL) = sLINE.Substring(4, 3).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")

@@ -109,6 +109,7 @@ Partial Public Class FPDCLASSjH30
 
                         ' Only fields 0 to 6 have commas, apostrophes, semicolons and double
                         ' quotes removed; from index 8 on, values are only right-trimmed.
+                        wTxtKMK = DJIY0701FAL(wTxtKMK, enc)
                         JISYFDW2(0, wSetCN + wCountNo) = wTxtKMK.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")        '１１．レコード番号=1～11
                         JISYFDW2(1, wSetCN + wCountNo) = wTxtKMK.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")         '２．枝番号
                         JISYFDW2(2, wSetCN + wCountNo) = wTxtKMK.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")     '３．介護保険者番号
@@ -264,6 +265,7 @@ Partial Public Class FPDCLASSjH30
                         Next
 
 
+                        wTxtKMK = DJIY0701FAL(wTxtKMK, enc)
                         JISYFDW2(0, wSetCN + wCountNo) = wTxtKMK.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")        '１１．レコード番号=1～11
                         JISYFDW2(1, wSetCN + wCountNo) = wTxtKMK.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")         '２．枝番号
                         JISYFDW2(2, wSetCN + wCountNo) = wTxtKMK.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")     '３．介護保険者番号

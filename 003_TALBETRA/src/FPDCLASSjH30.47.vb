@@ -104,6 +104,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' Columns 0 to 6 have commas, semicolons, and single and double quotes
                     ' removed. Columns 8 and up are only trimmed and keep those characters.
+                    strRec = DJIY0701FAL(strRec, enc)
                     JISYFDW2(0, SEQESREK + sRow) = strRec.Substring(0, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") 'レコード種別
                     JISYFDW2(1, SEQESREK + sRow) = strRec.Substring(2, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") 'レセプト番号
                     JISYFDW2(2, SEQESREK + sRow) = strRec.Substring(4, 3).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") 'レコード番号
@@ -259,6 +260,7 @@ Partial Public Class FPDCLASSjH30
                         JISYFDW2(ij, SEQESREK + sRow) = ""
                     Next
 
+                    strRec = DJIY0701FAL(strRec, enc)
                     JISYFDW2(0, SEQESREK + sRow) = strRec.Substring(0, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") 'レコード種別
                     JISYFDW2(1, SEQESREK + sRow) = strRec.Substring(2, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") 'レセプト番号
                     JISYFDW2(2, SEQESREK + sRow) = strRec.Substring(4, 3).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") 'レコード番号
@@ -410,6 +412,7 @@ Partial Public Class FPDCLASSjH30
                         Next
 
 
+                        strRec = DJIY0701FAL(strRec, enc)
                         JISYFDW2(0, SEQESREK + sRow) = strRec.Substring(0, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") 'レコード種別
                         JISYFDW2(1, SEQESREK + sRow) = strRec.Substring(2, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") 'レセプト番号
                         JISYFDW2(2, SEQESREK + sRow) = strRec.Substring(4, 3).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") 'レコード番号

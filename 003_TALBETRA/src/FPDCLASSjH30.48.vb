@@ -101,6 +101,7 @@ Partial Public Class FPDCLASSjH30
                     Next
                     ' Code fields are right-trimmed and have commas, single quotes, semicolons and
                     ' double quotes removed. Amount fields are only right-trimmed.
+                    strREC = DJIY0701FAL(strREC, enc)
                     JISYFDW2(0, lngROW + lngCOL) = strREC.Substring(0, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(1, lngROW + lngCOL) = strREC.Substring(2, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(2, lngROW + lngCOL) = strREC.Substring(4, 3).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
@@ -273,6 +274,7 @@ Partial Public Class FPDCLASSjH30
                     Next
                     ' The layout matches the "01" record, with code fields stripped of , ' ; and
                     ' ".
+                    strREC = DJIY0701FAL(strREC, enc)
                     JISYFDW2(0, lngROW + lngCOL) = strREC.Substring(0, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(1, lngROW + lngCOL) = strREC.Substring(2, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(2, lngROW + lngCOL) = strREC.Substring(4, 3).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
@@ -437,6 +439,7 @@ Partial Public Class FPDCLASSjH30
                         JISYFDW2(ii, lngROW + lngCOL) = ""
                     Next
                     ' The code-field layout is the same as in the "01" and "02" readers.
+                    strREC = DJIY0701FAL(strREC, enc)
                     JISYFDW2(0, lngROW + lngCOL) = strREC.Substring(0, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(1, lngROW + lngCOL) = strREC.Substring(2, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(2, lngROW + lngCOL) = strREC.Substring(4, 3).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")

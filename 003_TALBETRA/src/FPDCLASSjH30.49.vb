@@ -96,6 +96,7 @@ Partial Public Class FPDCLASSjH30
                         For j As Integer = 0 To JISYFDW2.GetLength(0) - 1
                             JISYFDW2(j, rsu + num) = ""
                         Next
+                        XR = DJIY0701FAL(XR, enc)
                         JISYFDW2(0, rsu + num) = XR.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") '0 提供年月
                         JISYFDW2(1, rsu + num) = XR.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") '1 保険者番号
                         JISYFDW2(2, rsu + num) = XR.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") '2 交換情報識別番号

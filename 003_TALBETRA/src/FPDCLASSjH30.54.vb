@@ -84,6 +84,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' Commas, both kinds of quote and semicolons are removed from these
                     ' identifying text fields. The count fields below are only right-trimmed.
+                    BUFDATA = DJIY0701FAL(BUFDATA, code)
                     JISYFDW2(0, DATALIST + ARRY2BOTTOM) = BUFDATA.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "") '項目定義子
                     JISYFDW2(1, DATALIST + ARRY2BOTTOM) = BUFDATA.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "") '検索番号
                     JISYFDW2(2, DATALIST + ARRY2BOTTOM) = BUFDATA.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "") '表示識別
@@ -235,6 +236,7 @@ Partial Public Class FPDCLASSjH30
                         JISYFDW2(GC, DATALIST + ARRY2BOTTOM) = ""
                     Next
 
+                    BUFDATA = DJIY0701FAL(BUFDATA, code)
                     JISYFDW2(0, DATALIST + ARRY2BOTTOM) = BUFDATA.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "") '項目定義子
                     JISYFDW2(1, DATALIST + ARRY2BOTTOM) = BUFDATA.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "") '検索番号
                     JISYFDW2(2, DATALIST + ARRY2BOTTOM) = BUFDATA.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "") '表示識別

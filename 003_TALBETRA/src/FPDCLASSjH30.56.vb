@@ -98,6 +98,7 @@ Partial Public Class FPDCLASSjH30
 
                 ' Only fields 0 to 6 have commas, quotes and semicolons removed; later fields are
                 ' only trimmed.
+                w = DJIY0701FAL(w, SJIS)
                 JISYFDW2(0, wMAX + wSTART) = w.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") '~メーカーコード (2)				2
                 JISYFDW2(1, wMAX + wSTART) = w.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") '~測定項目区分            (2)  4
                 JISYFDW2(2, wMAX + wSTART) = w.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") '~機種区分                (3)  7

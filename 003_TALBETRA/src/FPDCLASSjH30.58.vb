@@ -77,6 +77,7 @@ Partial Public Class FPDCLASSjH30
 
                         ' Text fields 0 to 6 have commas, single quotes, semicolons and double
                         ' quotes removed. Fields from row 8 on are only right-trimmed.
+                        rstr = DJIY0701FAL(rstr, enc)
                         JISYFDW2(0, rcnt + tcnt) = rstr.Substring(0, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")
                         JISYFDW2(1, rcnt + tcnt) = rstr.Substring(2, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")
                         JISYFDW2(2, rcnt + tcnt) = rstr.Substring(4, 3).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")
@@ -204,6 +205,7 @@ Partial Public Class FPDCLASSjH30
                             JISYFDW2(j, rcnt + tcnt) = ""
                         Next
 
+                        rstr = DJIY0701FAL(rstr, enc)
                         JISYFDW2(0, rcnt + tcnt) = rstr.Substring(0, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")
                         JISYFDW2(1, rcnt + tcnt) = rstr.Substring(2, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")
                         JISYFDW2(2, rcnt + tcnt) = rstr.Substring(4, 3).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")
@@ -333,6 +335,7 @@ Partial Public Class FPDCLASSjH30
                             JISYFDW2(j, rcnt + tcnt) = ""
                         Next
 
+                        rstr = DJIY0701FAL(rstr, enc)
                         JISYFDW2(0, rcnt + tcnt) = rstr.Substring(0, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")
                         JISYFDW2(1, rcnt + tcnt) = rstr.Substring(2, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")
                         JISYFDW2(2, rcnt + tcnt) = rstr.Substring(4, 3).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")

@@ -78,6 +78,7 @@ Partial Public Class FPDCLASSjH30
                     Next
                     ' Text fields 0 to 6 have commas, single quotes, semicolons and double quotes
                     ' removed. Fields 8 onward are only trimmed.
+                    r = DJIY0701FAL(r, enc)
                     JISYFDW2(0, cnt + PNTF) = r.Substring(0, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
 
                     JISYFDW2(1, cnt + PNTF) = r.Substring(2, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
@@ -217,7 +218,8 @@ Partial Public Class FPDCLASSjH30
                         For pcnt = 0 To JISYFDW2.GetLength(0) - 1
                             JISYFDW2(pcnt, cnt + PNTF) = ""
                         Next
-                        JISYFDW2(0, cnt + PNTF) = r.Substring(0, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
+                        r = DJIY0701FAL(r, enc)
+                    JISYFDW2(0, cnt + PNTF) = r.Substring(0, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
 
                         JISYFDW2(1, cnt + PNTF) = r.Substring(2, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
 

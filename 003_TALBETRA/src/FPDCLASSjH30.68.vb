@@ -95,6 +95,7 @@ Partial Public Class FPDCLASSjH30
                         ' Header fields 1 to 7 have commas, single quotes, semicolons and double
                         ' quotes (Chr(34)) removed. The figures from row 8 onward are only
                         ' right-trimmed.
+                        ReadLine = DJIY0701FAL(ReadLine, enc)
                         JISYFDW2(0, rec_idx + data_idx) = ReadLine.Substring(0, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "") '1:資金調達
                         JISYFDW2(1, rec_idx + data_idx) = ReadLine.Substring(2, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "") '2:手形等の資金化
                         JISYFDW2(2, rec_idx + data_idx) = ReadLine.Substring(4, 3).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "") '3:決算期
@@ -277,6 +278,7 @@ Partial Public Class FPDCLASSjH30
                             JISYFDW2(i, rec_idx + data_idx) = ""
                         Next
 
+                        ReadLine = DJIY0701FAL(ReadLine, enc)
                         JISYFDW2(0, rec_idx + data_idx) = ReadLine.Substring(0, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "") '1:資金調達
                         JISYFDW2(1, rec_idx + data_idx) = ReadLine.Substring(2, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "") '2:手形等の資金化
                         JISYFDW2(2, rec_idx + data_idx) = ReadLine.Substring(4, 3).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "") '3:決算期
@@ -445,6 +447,7 @@ Partial Public Class FPDCLASSjH30
                             JISYFDW2(i, rec_idx + data_idx) = ""
                         Next
 
+                        ReadLine = DJIY0701FAL(ReadLine, enc)
                         JISYFDW2(0, rec_idx + data_idx) = ReadLine.Substring(0, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "") '1:資金調達
                         JISYFDW2(1, rec_idx + data_idx) = ReadLine.Substring(2, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "") '2:手形等の資金化
                         JISYFDW2(2, rec_idx + data_idx) = ReadLine.Substring(4, 3).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "") '3:決算期

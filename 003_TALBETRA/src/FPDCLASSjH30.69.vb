@@ -81,6 +81,7 @@ Partial Public Class FPDCLASSjH30
                         Next
                         ' Only the key and name fields in slots 0 to 6 lose commas, quotes and
                         ' semicolons. The amount fields only lose trailing spaces.
+                        rStr2 = DJIY0701FAL(rStr2, enc)
                         JISYFDW2(0, cnt + MAX) = rStr2.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                         JISYFDW2(1, cnt + MAX) = rStr2.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                         JISYFDW2(2, cnt + MAX) = rStr2.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
@@ -239,6 +240,7 @@ Partial Public Class FPDCLASSjH30
                         For j = 0 To JISYFDW2.GetLength(0) - 1
                             JISYFDW2(j, cnt + MAX) = ""
                         Next
+                        rStr2 = DJIY0701FAL(rStr2, enc)
                         JISYFDW2(0, cnt + MAX) = rStr2.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                         JISYFDW2(1, cnt + MAX) = rStr2.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                         JISYFDW2(2, cnt + MAX) = rStr2.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")

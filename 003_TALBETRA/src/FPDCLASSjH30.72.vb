@@ -63,6 +63,7 @@ Partial Public Class FPDCLASSjH30
 
                 ' Only fields 0 to 6 have commas, apostrophes, semicolons and double quotes
                 ' removed. Fields from 8 on are only trimmed.
+                WORK0 = DJIY0701FAL(WORK0, enc)
                 JISYFDW2(0, ix2 + iX1) = WORK0.Substring(0, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")
                 JISYFDW2(1, ix2 + iX1) = WORK0.Substring(2, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")
                 JISYFDW2(2, ix2 + iX1) = WORK0.Substring(4, 3).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")

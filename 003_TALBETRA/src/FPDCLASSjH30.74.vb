@@ -76,6 +76,7 @@ Partial Public Class FPDCLASSjH30
                     Next
                     ' Only fields 0 to 6 have commas, quotes and semicolons removed. Fields 8 and
                     ' up are only trimmed.
+                    SAGYO_DATA_LINE = DJIY0701FAL(SAGYO_DATA_LINE, enc)
                     JISYFDW2(0, YFDWNOW + YFDWMAX) = SAGYO_DATA_LINE.Substring(0, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(1, YFDWNOW + YFDWMAX) = SAGYO_DATA_LINE.Substring(2, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(2, YFDWNOW + YFDWMAX) = SAGYO_DATA_LINE.Substring(4, 3).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")

@@ -419,6 +419,7 @@ Partial Public Class FPDCLASSjH30
                 Next
                 ' Each field is trimmed on the right only and loses commas, single and double
                 ' quotes and semicolons. Leading spaces are kept.
+                strDATA = DJIY0701FAL(strDATA, Enc)
                 JISK042BW1(0, RECCNT + MAX_COL) = strDATA.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") '年度
                 JISK042BW1(1, RECCNT + MAX_COL) = strDATA.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") 'TCD
                 JISK042BW1(2, RECCNT + MAX_COL) = strDATA.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") 'HCD
