@@ -122,12 +122,12 @@ Partial Public Class FPDCLASSjH30
 
                         ' The whole grade code is stored as well as its three two-character parts.
                         wSQL += ",J200101 = '" & EscapeQuote(JISYFDW2(10, i)) & "'"
-                        ' A grade code that is not blank must have at least six characters. It is
-                        ' split into three two-character parts, so "010203" stores "01", "02" and
-                        ' "03". A shorter code throws.
-                        wSQL += ",J200201 = '" & EscapeQuote(If(ZSKYUU.Trim <> "", ZSKYUU.Substring(0, 2), "")) & "'"
-                        wSQL += ",J200301 = '" & EscapeQuote(If(ZSKYUU.Trim <> "", ZSKYUU.Substring(2, 2), "")) & "'"
-                        wSQL += ",J200401 = '" & EscapeQuote(If(ZSKYUU.Trim <> "", ZSKYUU.Substring(4, 2), "")) & "'"
+                        ' A grade code that is not blank is split into three two-character parts,
+                        ' so "010203" stores "01", "02" and "03". A shorter code gives shorter or
+                        ' empty parts.
+                        wSQL += ",J200201 = '" & EscapeQuote(If(ZSKYUU.Trim <> "", Mid(ZSKYUU, 1, 2), "")) & "'"
+                        wSQL += ",J200301 = '" & EscapeQuote(If(ZSKYUU.Trim <> "", Mid(ZSKYUU, 3, 2), "")) & "'"
+                        wSQL += ",J200401 = '" & EscapeQuote(If(ZSKYUU.Trim <> "", Mid(ZSKYUU, 5, 2), "")) & "'"
                         If wob.Trim <> "" And ZSKYUU.Trim <> "" Then
                             ' wob always holds eight characters, so only the grade code decides
                             ' whether the name is looked up. A blank code stores an empty name.
@@ -146,9 +146,9 @@ Partial Public Class FPDCLASSjH30
                         wSQL += ",J204801 = " & Val(JISYFDW2(16, i))        '特殊疾病に対する特別児童扶養手当の支給
 
                         wSQL += ",J200102 = '" & EscapeQuote(JISYFDW2(17, i)) & "'"
-                        wSQL += ",J200202 = '" & EscapeQuote(If(T1KYUU.Trim <> "", T1KYUU.Substring(0, 2), "")) & "'"
-                        wSQL += ",J200302 = '" & EscapeQuote(If(T1KYUU.Trim <> "", T1KYUU.Substring(2, 2), "")) & "'"
-                        wSQL += ",J200402 = '" & EscapeQuote(If(T1KYUU.Trim <> "", T1KYUU.Substring(4, 2), "")) & "'"
+                        wSQL += ",J200202 = '" & EscapeQuote(If(T1KYUU.Trim <> "", Mid(T1KYUU, 1, 2), "")) & "'"
+                        wSQL += ",J200302 = '" & EscapeQuote(If(T1KYUU.Trim <> "", Mid(T1KYUU, 3, 2), "")) & "'"
+                        wSQL += ",J200402 = '" & EscapeQuote(If(T1KYUU.Trim <> "", Mid(T1KYUU, 5, 2), "")) & "'"
                         If wob.Trim <> "" And T1KYUU.Trim <> "" Then
                             wSQL += ",J204002 = '" & EscapeQuote(Refer("附表事業名", "中名称", "NENDO='" & NENDO & "' AND 区分=2 AND CD='" & EscapeQuote(T1KYUU.Trim) & "'")) & "'"
                         Else
@@ -162,9 +162,9 @@ Partial Public Class FPDCLASSjH30
                         wSQL += ",J204802 = " & Val(JISYFDW2(23, i))        '特殊疾病に対する特別児童扶養手当の支給
 
                         wSQL += ",J200103 = '" & EscapeQuote(JISYFDW2(24, i)) & "'"
-                        wSQL += ",J200203 = '" & EscapeQuote(If(T2KYUU.Trim <> "", T2KYUU.Substring(0, 2), "")) & "'"
-                        wSQL += ",J200303 = '" & EscapeQuote(If(T2KYUU.Trim <> "", T2KYUU.Substring(2, 2), "")) & "'"
-                        wSQL += ",J200403 = '" & EscapeQuote(If(T2KYUU.Trim <> "", T2KYUU.Substring(4, 2), "")) & "'"
+                        wSQL += ",J200203 = '" & EscapeQuote(If(T2KYUU.Trim <> "", Mid(T2KYUU, 1, 2), "")) & "'"
+                        wSQL += ",J200303 = '" & EscapeQuote(If(T2KYUU.Trim <> "", Mid(T2KYUU, 3, 2), "")) & "'"
+                        wSQL += ",J200403 = '" & EscapeQuote(If(T2KYUU.Trim <> "", Mid(T2KYUU, 5, 2), "")) & "'"
                         If wob.Trim <> "" And T2KYUU.Trim <> "" Then
                             wSQL += ",J204003 = '" & EscapeQuote(Refer("附表事業名", "中名称", "NENDO='" & NENDO & "' AND 区分=2 AND CD='" & EscapeQuote(T2KYUU.Trim) & "'")) & "'"
                         Else
@@ -178,9 +178,9 @@ Partial Public Class FPDCLASSjH30
                         wSQL += ",J204803 = " & Val(JISYFDW2(30, i))        '特殊疾病に対する特別児童扶養手当の支給
 
                         wSQL += ",J200104 = '" & EscapeQuote(JISYFDW2(31, i)) & "'"
-                        wSQL += ",J200204 = '" & EscapeQuote(If(T3KYUU.Trim <> "", T3KYUU.Substring(0, 2), "")) & "'"
-                        wSQL += ",J200304 = '" & EscapeQuote(If(T3KYUU.Trim <> "", T3KYUU.Substring(2, 2), "")) & "'"
-                        wSQL += ",J200404 = '" & EscapeQuote(If(T3KYUU.Trim <> "", T3KYUU.Substring(4, 2), "")) & "'"
+                        wSQL += ",J200204 = '" & EscapeQuote(If(T3KYUU.Trim <> "", Mid(T3KYUU, 1, 2), "")) & "'"
+                        wSQL += ",J200304 = '" & EscapeQuote(If(T3KYUU.Trim <> "", Mid(T3KYUU, 3, 2), "")) & "'"
+                        wSQL += ",J200404 = '" & EscapeQuote(If(T3KYUU.Trim <> "", Mid(T3KYUU, 5, 2), "")) & "'"
                         If wob.Trim <> "" And T3KYUU.Trim <> "" Then
                             wSQL += ",J204004 = '" & EscapeQuote(Refer("附表事業名", "中名称", "NENDO='" & NENDO & "' AND 区分=2 AND CD='" & EscapeQuote(T3KYUU.Trim) & "'")) & "'"
                         Else
@@ -195,9 +195,9 @@ Partial Public Class FPDCLASSjH30
 
 
                         wSQL += ",J200105 = '" & EscapeQuote(JISYFDW2(38, i)) & "'"
-                        wSQL += ",J200205 = '" & EscapeQuote(If(T4KYUU.Trim <> "", T4KYUU.Substring(0, 2), "")) & "'"
-                        wSQL += ",J200305 = '" & EscapeQuote(If(T4KYUU.Trim <> "", T4KYUU.Substring(2, 2), "")) & "'"
-                        wSQL += ",J200405 = '" & EscapeQuote(If(T4KYUU.Trim <> "", T4KYUU.Substring(4, 2), "")) & "'"
+                        wSQL += ",J200205 = '" & EscapeQuote(If(T4KYUU.Trim <> "", Mid(T4KYUU, 1, 2), "")) & "'"
+                        wSQL += ",J200305 = '" & EscapeQuote(If(T4KYUU.Trim <> "", Mid(T4KYUU, 3, 2), "")) & "'"
+                        wSQL += ",J200405 = '" & EscapeQuote(If(T4KYUU.Trim <> "", Mid(T4KYUU, 5, 2), "")) & "'"
                         If wob.Trim <> "" And T4KYUU.Trim <> "" Then
                             wSQL += ",J204005 = '" & EscapeQuote(Refer("附表事業名", "中名称", "NENDO='" & NENDO & "' AND 区分=2 AND CD='" & EscapeQuote(T4KYUU.Trim) & "'")) & "'"
                         Else
@@ -211,9 +211,9 @@ Partial Public Class FPDCLASSjH30
                         wSQL += ",J204805 = " & Val(JISYFDW2(44, i))        '特殊疾病に対する特別児童扶養手当の支給
 
                         wSQL += ",J200106 = '" & EscapeQuote(JISYFDW2(45, i)) & "'"
-                        wSQL += ",J200206 = '" & EscapeQuote(If(T5KYUU.Trim <> "", T5KYUU.Substring(0, 2), "")) & "'"
-                        wSQL += ",J200306 = '" & EscapeQuote(If(T5KYUU.Trim <> "", T5KYUU.Substring(2, 2), "")) & "'"
-                        wSQL += ",J200406 = '" & EscapeQuote(If(T5KYUU.Trim <> "", T5KYUU.Substring(4, 2), "")) & "'"
+                        wSQL += ",J200206 = '" & EscapeQuote(If(T5KYUU.Trim <> "", Mid(T5KYUU, 1, 2), "")) & "'"
+                        wSQL += ",J200306 = '" & EscapeQuote(If(T5KYUU.Trim <> "", Mid(T5KYUU, 3, 2), "")) & "'"
+                        wSQL += ",J200406 = '" & EscapeQuote(If(T5KYUU.Trim <> "", Mid(T5KYUU, 5, 2), "")) & "'"
                         If wob.Trim <> "" And T5KYUU.Trim <> "" Then
                             wSQL += ",J204006 = '" & EscapeQuote(Refer("附表事業名", "中名称", "NENDO='" & NENDO & "' AND 区分=2 AND CD='" & EscapeQuote(T5KYUU.Trim) & "'")) & "'"
                         Else
@@ -227,9 +227,9 @@ Partial Public Class FPDCLASSjH30
                         wSQL += ",J204806 = " & Val(JISYFDW2(51, i))        '特殊疾病に対する特別児童扶養手当の支給
 
                         wSQL += ",J200107 = '" & EscapeQuote(JISYFDW2(52, i)) & "'"
-                        wSQL += ",J200207 = '" & EscapeQuote(If(T6KYUU.Trim <> "", T6KYUU.Substring(0, 2), "")) & "'"
-                        wSQL += ",J200307 = '" & EscapeQuote(If(T6KYUU.Trim <> "", T6KYUU.Substring(2, 2), "")) & "'"
-                        wSQL += ",J200407 = '" & EscapeQuote(If(T6KYUU.Trim <> "", T6KYUU.Substring(4, 2), "")) & "'"
+                        wSQL += ",J200207 = '" & EscapeQuote(If(T6KYUU.Trim <> "", Mid(T6KYUU, 1, 2), "")) & "'"
+                        wSQL += ",J200307 = '" & EscapeQuote(If(T6KYUU.Trim <> "", Mid(T6KYUU, 3, 2), "")) & "'"
+                        wSQL += ",J200407 = '" & EscapeQuote(If(T6KYUU.Trim <> "", Mid(T6KYUU, 5, 2), "")) & "'"
                         If wob.Trim <> "" And T6KYUU.Trim <> "" Then
                             wSQL += ",J204007 = '" & EscapeQuote(Refer("附表事業名", "中名称", "NENDO='" & NENDO & "' AND 区分=2 AND CD='" & EscapeQuote(T6KYUU.Trim) & "'")) & "'"
                         Else
@@ -243,9 +243,9 @@ Partial Public Class FPDCLASSjH30
                         wSQL += ",J204807 = " & Val(JISYFDW2(58, i))        '特殊疾病に対する特別児童扶養手当の支給
 
                         wSQL += ",J200108 = '" & EscapeQuote(JISYFDW2(59, i)) & "'"
-                        wSQL += ",J200208 = '" & EscapeQuote(If(T7KYUU.Trim <> "", T7KYUU.Substring(0, 2), "")) & "'"
-                        wSQL += ",J200308 = '" & EscapeQuote(If(T7KYUU.Trim <> "", T7KYUU.Substring(2, 2), "")) & "'"
-                        wSQL += ",J200408 = '" & EscapeQuote(If(T7KYUU.Trim <> "", T7KYUU.Substring(4, 2), "")) & "'"
+                        wSQL += ",J200208 = '" & EscapeQuote(If(T7KYUU.Trim <> "", Mid(T7KYUU, 1, 2), "")) & "'"
+                        wSQL += ",J200308 = '" & EscapeQuote(If(T7KYUU.Trim <> "", Mid(T7KYUU, 3, 2), "")) & "'"
+                        wSQL += ",J200408 = '" & EscapeQuote(If(T7KYUU.Trim <> "", Mid(T7KYUU, 5, 2), "")) & "'"
                         If wob.Trim <> "" And T7KYUU.Trim <> "" Then
                             wSQL += ",J204008 = '" & EscapeQuote(Refer("附表事業名", "中名称", "NENDO='" & NENDO & "' AND 区分=2 AND CD='" & EscapeQuote(T7KYUU.Trim) & "'")) & "'"
                         Else
@@ -259,9 +259,9 @@ Partial Public Class FPDCLASSjH30
                         wSQL += ",J204808 = " & Val(JISYFDW2(65, i))        '特殊疾病に対する特別児童扶養手当の支給
 
                         wSQL += ",J200109 = '" & EscapeQuote(JISYFDW2(66, i)) & "'"
-                        wSQL += ",J200209 = '" & EscapeQuote(If(T8KYUU.Trim <> "", T8KYUU.Substring(0, 2), "")) & "'"
-                        wSQL += ",J200309 = '" & EscapeQuote(If(T8KYUU.Trim <> "", T8KYUU.Substring(2, 2), "")) & "'"
-                        wSQL += ",J200409 = '" & EscapeQuote(If(T8KYUU.Trim <> "", T8KYUU.Substring(4, 2), "")) & "'"
+                        wSQL += ",J200209 = '" & EscapeQuote(If(T8KYUU.Trim <> "", Mid(T8KYUU, 1, 2), "")) & "'"
+                        wSQL += ",J200309 = '" & EscapeQuote(If(T8KYUU.Trim <> "", Mid(T8KYUU, 3, 2), "")) & "'"
+                        wSQL += ",J200409 = '" & EscapeQuote(If(T8KYUU.Trim <> "", Mid(T8KYUU, 5, 2), "")) & "'"
                         If wob.Trim <> "" And T8KYUU.Trim <> "" Then
                             wSQL += ",J204009 = '" & EscapeQuote(Refer("附表事業名", "中名称", "NENDO='" & NENDO & "' AND 区分=2 AND CD='" & EscapeQuote(T8KYUU.Trim) & "'")) & "'"
                         Else
@@ -425,9 +425,9 @@ Partial Public Class FPDCLASSjH30
                             wSQL += "," & (If(ZKDATE.Trim = "" Or ZKDATE = "000000", "NULL", "'" & J0021 & "'"))
 
                             wSQL += ", '" & EscapeQuote(JISYFDW2(10, i)) & "'"
-                            wSQL += ",'" & EscapeQuote(If(ZSKYUU.Trim <> "", ZSKYUU.Substring(0, 2), "")) & "'"
-                            wSQL += ",'" & EscapeQuote(If(ZSKYUU.Trim <> "", ZSKYUU.Substring(2, 2), "")) & "'"
-                            wSQL += ",'" & EscapeQuote(If(ZSKYUU.Trim <> "", ZSKYUU.Substring(4, 2), "")) & "'"
+                            wSQL += ",'" & EscapeQuote(If(ZSKYUU.Trim <> "", Mid(ZSKYUU, 1, 2), "")) & "'"
+                            wSQL += ",'" & EscapeQuote(If(ZSKYUU.Trim <> "", Mid(ZSKYUU, 3, 2), "")) & "'"
+                            wSQL += ",'" & EscapeQuote(If(ZSKYUU.Trim <> "", Mid(ZSKYUU, 5, 2), "")) & "'"
                             If wob.Trim <> "" And ZSKYUU.Trim <> "" Then
                                 wSQL += ", '" & EscapeQuote(Refer("附表事業名", "中名称", "NENDO='" & NENDO & "' AND 区分=2 AND CD='" & EscapeQuote(ZSKYUU.Trim) & "'")) & "'"
                             Else
@@ -441,9 +441,9 @@ Partial Public Class FPDCLASSjH30
                             wSQL += "," & Val(JISYFDW2(16, i))        '特殊疾病に対する特別児童扶養手当の支給
 
                             wSQL += ", '" & EscapeQuote(JISYFDW2(17, i)) & "'"
-                            wSQL += ",'" & EscapeQuote(If(T1KYUU.Trim <> "", T1KYUU.Substring(0, 2), "")) & "'"
-                            wSQL += ",'" & EscapeQuote(If(T1KYUU.Trim <> "", T1KYUU.Substring(2, 2), "")) & "'"
-                            wSQL += ",'" & EscapeQuote(If(T1KYUU.Trim <> "", T1KYUU.Substring(4, 2), "")) & "'"
+                            wSQL += ",'" & EscapeQuote(If(T1KYUU.Trim <> "", Mid(T1KYUU, 1, 2), "")) & "'"
+                            wSQL += ",'" & EscapeQuote(If(T1KYUU.Trim <> "", Mid(T1KYUU, 3, 2), "")) & "'"
+                            wSQL += ",'" & EscapeQuote(If(T1KYUU.Trim <> "", Mid(T1KYUU, 5, 2), "")) & "'"
                             If wob.Trim <> "" And T1KYUU.Trim <> "" Then
                                 wSQL += ", '" & EscapeQuote(Refer("附表事業名", "中名称", "NENDO='" & NENDO & "' AND 区分=2 AND CD='" & EscapeQuote(T1KYUU.Trim) & "'")) & "'"
                             Else
@@ -457,9 +457,9 @@ Partial Public Class FPDCLASSjH30
                             wSQL += "," & Val(JISYFDW2(23, i))        '特殊疾病に対する特別児童扶養手当の支給
 
                             wSQL += ", '" & EscapeQuote(JISYFDW2(24, i)) & "'"
-                            wSQL += ",'" & EscapeQuote(If(T2KYUU.Trim <> "", T2KYUU.Substring(0, 2), "")) & "'"
-                            wSQL += ",'" & EscapeQuote(If(T2KYUU.Trim <> "", T2KYUU.Substring(2, 2), "")) & "'"
-                            wSQL += ",'" & EscapeQuote(If(T2KYUU.Trim <> "", T2KYUU.Substring(4, 2), "")) & "'"
+                            wSQL += ",'" & EscapeQuote(If(T2KYUU.Trim <> "", Mid(T2KYUU, 1, 2), "")) & "'"
+                            wSQL += ",'" & EscapeQuote(If(T2KYUU.Trim <> "", Mid(T2KYUU, 3, 2), "")) & "'"
+                            wSQL += ",'" & EscapeQuote(If(T2KYUU.Trim <> "", Mid(T2KYUU, 5, 2), "")) & "'"
                             If wob.Trim <> "" And T2KYUU.Trim <> "" Then
                                 wSQL += ", '" & EscapeQuote(Refer("附表事業名", "中名称", "NENDO='" & NENDO & "' AND 区分=2 AND CD='" & EscapeQuote(T2KYUU.Trim) & "'")) & "'"
                             Else
@@ -473,9 +473,9 @@ Partial Public Class FPDCLASSjH30
                             wSQL += "," & Val(JISYFDW2(30, i))        '特殊疾病に対する特別児童扶養手当の支給
 
                             wSQL += ", '" & EscapeQuote(JISYFDW2(31, i)) & "'"
-                            wSQL += ",'" & EscapeQuote(If(T3KYUU.Trim <> "", T3KYUU.Substring(0, 2), "")) & "'"
-                            wSQL += ",'" & EscapeQuote(If(T3KYUU.Trim <> "", T3KYUU.Substring(2, 2), "")) & "'"
-                            wSQL += ",'" & EscapeQuote(If(T3KYUU.Trim <> "", T3KYUU.Substring(4, 2), "")) & "'"
+                            wSQL += ",'" & EscapeQuote(If(T3KYUU.Trim <> "", Mid(T3KYUU, 1, 2), "")) & "'"
+                            wSQL += ",'" & EscapeQuote(If(T3KYUU.Trim <> "", Mid(T3KYUU, 3, 2), "")) & "'"
+                            wSQL += ",'" & EscapeQuote(If(T3KYUU.Trim <> "", Mid(T3KYUU, 5, 2), "")) & "'"
                             If wob.Trim <> "" And T3KYUU.Trim <> "" Then
                                 wSQL += ", '" & EscapeQuote(Refer("附表事業名", "中名称", "NENDO='" & NENDO & "' AND 区分=2 AND CD='" & EscapeQuote(T3KYUU.Trim) & "'")) & "'"
                             Else
@@ -490,9 +490,9 @@ Partial Public Class FPDCLASSjH30
 
 
                             wSQL += ", '" & EscapeQuote(JISYFDW2(38, i)) & "'"
-                            wSQL += ",'" & EscapeQuote(If(T4KYUU.Trim <> "", T4KYUU.Substring(0, 2), "")) & "'"
-                            wSQL += ",'" & EscapeQuote(If(T4KYUU.Trim <> "", T4KYUU.Substring(2, 2), "")) & "'"
-                            wSQL += ",'" & EscapeQuote(If(T4KYUU.Trim <> "", T4KYUU.Substring(4, 2), "")) & "'"
+                            wSQL += ",'" & EscapeQuote(If(T4KYUU.Trim <> "", Mid(T4KYUU, 1, 2), "")) & "'"
+                            wSQL += ",'" & EscapeQuote(If(T4KYUU.Trim <> "", Mid(T4KYUU, 3, 2), "")) & "'"
+                            wSQL += ",'" & EscapeQuote(If(T4KYUU.Trim <> "", Mid(T4KYUU, 5, 2), "")) & "'"
                             If wob.Trim <> "" And T4KYUU.Trim <> "" Then
                                 wSQL += ", '" & EscapeQuote(Refer("附表事業名", "中名称", "NENDO='" & NENDO & "' AND 区分=2 AND CD='" & EscapeQuote(T4KYUU.Trim) & "'")) & "'"
                             Else
@@ -506,9 +506,9 @@ Partial Public Class FPDCLASSjH30
                             wSQL += "," & Val(JISYFDW2(44, i))        '特殊疾病に対する特別児童扶養手当の支給
 
                             wSQL += ", '" & EscapeQuote(JISYFDW2(45, i)) & "'"
-                            wSQL += ",'" & EscapeQuote(If(T5KYUU.Trim <> "", T5KYUU.Substring(0, 2), "")) & "'"
-                            wSQL += ",'" & EscapeQuote(If(T5KYUU.Trim <> "", T5KYUU.Substring(2, 2), "")) & "'"
-                            wSQL += ",'" & EscapeQuote(If(T5KYUU.Trim <> "", T5KYUU.Substring(4, 2), "")) & "'"
+                            wSQL += ",'" & EscapeQuote(If(T5KYUU.Trim <> "", Mid(T5KYUU, 1, 2), "")) & "'"
+                            wSQL += ",'" & EscapeQuote(If(T5KYUU.Trim <> "", Mid(T5KYUU, 3, 2), "")) & "'"
+                            wSQL += ",'" & EscapeQuote(If(T5KYUU.Trim <> "", Mid(T5KYUU, 5, 2), "")) & "'"
                             If wob.Trim <> "" And T5KYUU.Trim <> "" Then
                                 wSQL += ", '" & EscapeQuote(Refer("附表事業名", "中名称", "NENDO='" & NENDO & "' AND 区分=2 AND CD='" & EscapeQuote(T5KYUU.Trim) & "'")) & "'"
                             Else
@@ -522,9 +522,9 @@ Partial Public Class FPDCLASSjH30
                             wSQL += "," & Val(JISYFDW2(51, i))        '特殊疾病に対する特別児童扶養手当の支給
 
                             wSQL += ", '" & EscapeQuote(JISYFDW2(52, i)) & "'"
-                            wSQL += ",'" & EscapeQuote(If(T6KYUU.Trim <> "", T6KYUU.Substring(0, 2), "")) & "'"
-                            wSQL += ",'" & EscapeQuote(If(T6KYUU.Trim <> "", T6KYUU.Substring(2, 2), "")) & "'"
-                            wSQL += ",'" & EscapeQuote(If(T6KYUU.Trim <> "", T6KYUU.Substring(4, 2), "")) & "'"
+                            wSQL += ",'" & EscapeQuote(If(T6KYUU.Trim <> "", Mid(T6KYUU, 1, 2), "")) & "'"
+                            wSQL += ",'" & EscapeQuote(If(T6KYUU.Trim <> "", Mid(T6KYUU, 3, 2), "")) & "'"
+                            wSQL += ",'" & EscapeQuote(If(T6KYUU.Trim <> "", Mid(T6KYUU, 5, 2), "")) & "'"
                             If wob.Trim <> "" And T6KYUU.Trim <> "" Then
                                 wSQL += ", '" & EscapeQuote(Refer("附表事業名", "中名称", "NENDO='" & NENDO & "' AND 区分=2 AND CD='" & EscapeQuote(T6KYUU.Trim) & "'")) & "'"
                             Else
@@ -538,9 +538,9 @@ Partial Public Class FPDCLASSjH30
                             wSQL += "," & Val(JISYFDW2(58, i))        '特殊疾病に対する特別児童扶養手当の支給
 
                             wSQL += ", '" & EscapeQuote(JISYFDW2(59, i)) & "'"
-                            wSQL += ",'" & EscapeQuote(If(T7KYUU.Trim <> "", T7KYUU.Substring(0, 2), "")) & "'"
-                            wSQL += ",'" & EscapeQuote(If(T7KYUU.Trim <> "", T7KYUU.Substring(2, 2), "")) & "'"
-                            wSQL += ",'" & EscapeQuote(If(T7KYUU.Trim <> "", T7KYUU.Substring(4, 2), "")) & "'"
+                            wSQL += ",'" & EscapeQuote(If(T7KYUU.Trim <> "", Mid(T7KYUU, 1, 2), "")) & "'"
+                            wSQL += ",'" & EscapeQuote(If(T7KYUU.Trim <> "", Mid(T7KYUU, 3, 2), "")) & "'"
+                            wSQL += ",'" & EscapeQuote(If(T7KYUU.Trim <> "", Mid(T7KYUU, 5, 2), "")) & "'"
                             If wob.Trim <> "" And T7KYUU.Trim <> "" Then
                                 wSQL += ", '" & EscapeQuote(Refer("附表事業名", "中名称", "NENDO='" & NENDO & "' AND 区分=2 AND CD='" & EscapeQuote(T7KYUU.Trim) & "'")) & "'"
                             Else
@@ -554,9 +554,9 @@ Partial Public Class FPDCLASSjH30
                             wSQL += "," & Val(JISYFDW2(65, i))        '特殊疾病に対する特別児童扶養手当の支給
 
                             wSQL += ", '" & EscapeQuote(JISYFDW2(66, i)) & "'"
-                            wSQL += ",'" & EscapeQuote(If(T8KYUU.Trim <> "", T8KYUU.Substring(0, 2), "")) & "'"
-                            wSQL += ",'" & EscapeQuote(If(T8KYUU.Trim <> "", T8KYUU.Substring(2, 2), "")) & "'"
-                            wSQL += ",'" & EscapeQuote(If(T8KYUU.Trim <> "", T8KYUU.Substring(4, 2), "")) & "'"
+                            wSQL += ",'" & EscapeQuote(If(T8KYUU.Trim <> "", Mid(T8KYUU, 1, 2), "")) & "'"
+                            wSQL += ",'" & EscapeQuote(If(T8KYUU.Trim <> "", Mid(T8KYUU, 3, 2), "")) & "'"
+                            wSQL += ",'" & EscapeQuote(If(T8KYUU.Trim <> "", Mid(T8KYUU, 5, 2), "")) & "'"
                             If wob.Trim <> "" And T8KYUU.Trim <> "" Then
                                 wSQL += ", '" & EscapeQuote(Refer("附表事業名", "中名称", "NENDO='" & NENDO & "' AND 区分=2 AND CD='" & EscapeQuote(T8KYUU.Trim) & "'")) & "'"
                             Else

@@ -115,11 +115,11 @@ Partial Public Class FPDCLASSjH30
                                                    If(分類 = 15, sJ(0), " "))))))))))))))).Trim, "'", "''") & "'"
                             ' J0002 to J0004 are the two-character pieces at offsets 0, 2 and
                             ' 4 of the untrimmed sK, each then trimmed; "010203" gives "01",
-                            ' "02" and "03". A non-blank sK shorter than six characters makes
-                            ' Substring throw, which ends the whole run through the Catch.
-                            sql += ",J0002 = '" & If(sK.Trim <> "", Replace(sK.Substring(0, 2).Trim, "'", "''"), "") & "'"
-                            sql += ",J0003 = '" & If(sK.Trim <> "", Replace(sK.Substring(2, 2).Trim, "'", "''"), "") & "'"
-                            sql += ",J0004 = '" & If(sK.Trim <> "", Replace(sK.Substring(4, 2).Trim, "'", "''"), "") & "'"
+                            ' "02" and "03". A non-blank sK shorter than six characters gives
+                            ' shorter or empty pieces.
+                            sql += ",J0002 = '" & If(sK.Trim <> "", Replace(Mid(sK, 1, 2).Trim, "'", "''"), "") & "'"
+                            sql += ",J0003 = '" & If(sK.Trim <> "", Replace(Mid(sK, 3, 2).Trim, "'", "''"), "") & "'"
+                            sql += ",J0004 = '" & If(sK.Trim <> "", Replace(Mid(sK, 5, 2).Trim, "'", "''"), "") & "'"
                             ' nendo always has eight characters here, so only a blank sK leads
                             ' to an empty J0010.
                             If nendo.Trim <> "" And sK.Trim <> "" Then
@@ -334,9 +334,9 @@ Partial Public Class FPDCLASSjH30
                                                    If(分類 = 13, sI(50),
                                                    If(分類 = 14, sI(60),
                                                    If(分類 = 15, sJ(0), " "))))))))))))))).Trim, "'", "''") & "'"
-                                sql += ",'" & If(sK.Trim <> "", Replace(sK.Substring(0, 2).Trim, "'", "''"), "") & "'"
-                                sql += ",'" & If(sK.Trim <> "", Replace(sK.Substring(2, 2).Trim, "'", "''"), "") & "'"
-                                sql += ",'" & If(sK.Trim <> "", Replace(sK.Substring(4, 2).Trim, "'", "''"), "") & "'"
+                                sql += ",'" & If(sK.Trim <> "", Replace(Mid(sK, 1, 2).Trim, "'", "''"), "") & "'"
+                                sql += ",'" & If(sK.Trim <> "", Replace(Mid(sK, 3, 2).Trim, "'", "''"), "") & "'"
+                                sql += ",'" & If(sK.Trim <> "", Replace(Mid(sK, 5, 2).Trim, "'", "''"), "") & "'"
                                 If nendo.Trim <> "" And sK.Trim <> "" Then
                                     sql += ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & g基準日 & "' AND 区分=2 AND CD='" & Replace(sK.Trim, "'", "''") & "'"), "'", "''") & "'"
                                 Else

@@ -103,11 +103,11 @@ Partial Public Class FPDCLASSjH30
                             sql = sql & ",J0001 = '" & If(DIV = 1, DATA(0), If(DIV = 2, DATA(10), If(DIV = 3, DATA(20), If(DIV = 4, DATA(30), If(DIV = 5, DATA(40), If(DIV = 6, DATA(50), If(DIV = 7, DATA(60), If(DIV = 8, HOSYU8F41B(0), If(DIV = 9, HOSYU8F41B(10), If(DIV = 10, HOSYU9F41B(0), If(DIV = 11, HOSYU9F41B(10), If(DIV = 12, HOSYU9F41B(20), If(DIV = 13, HOSYU9F41B(30), If(DIV = 14, HOSYU9F41B(40), If(DIV = 15, HOSYU9F41B(50), If(DIV = 16, HOSYU9F41B(60), If(DIV = 17, HOSYU10F41B(0), If(DIV = 18, HOSYU10F41B(10), " ")))))))))))))))))).Trim.Replace("'", "''") & "'"
                             ' J0002 to J0004 are two-character slices of the untrimmed code, so
                             ' 010203 gives 01, 02 and 03. A non-blank code shorter than six
-                            ' characters makes Substring throw, which ends the whole import
-                            ' through the Catch. A leading space shifts every slice.
-                            sql = sql & ",J0002 = '" & If(J0002.Trim <> "", J0002.Substring(0, 2).Trim.Replace("'", "''"), "") & "'"
-                            sql = sql & ",J0003 = '" & If(J0002.Trim <> "", J0002.Substring(2, 2).Trim.Replace("'", "''"), "") & "'"
-                            sql = sql & ",J0004 = '" & If(J0002.Trim <> "", J0002.Substring(4, 2).Trim.Replace("'", "''"), "") & "'"
+                            ' characters gives shorter or empty slices. A leading space shifts
+                            ' every slice.
+                            sql = sql & ",J0002 = '" & If(J0002.Trim <> "", Mid(J0002, 1, 2).Trim.Replace("'", "''"), "") & "'"
+                            sql = sql & ",J0003 = '" & If(J0002.Trim <> "", Mid(J0002, 3, 2).Trim.Replace("'", "''"), "") & "'"
+                            sql = sql & ",J0004 = '" & If(J0002.Trim <> "", Mid(J0002, 5, 2).Trim.Replace("'", "''"), "") & "'"
                             ' T08F41B is never blank, so only the code decides whether the name is
                             ' looked up.
                             If T08F41B.Trim <> "" And J0002.Trim <> "" Then
@@ -173,9 +173,9 @@ Partial Public Class FPDCLASSjH30
                                 sql = sql & "," & DIV
                                 sql = sql & ",'" & CHKKEY.Replace("'", "''") & "'"
                                 sql = sql & ", '" & If(DIV = 1, DATA(0), If(DIV = 2, DATA(10), If(DIV = 3, DATA(20), If(DIV = 4, DATA(30), If(DIV = 5, DATA(40), If(DIV = 6, DATA(50), If(DIV = 7, DATA(60), If(DIV = 8, HOSYU8F41B(0), If(DIV = 9, HOSYU8F41B(10), If(DIV = 10, HOSYU9F41B(0), If(DIV = 11, HOSYU9F41B(10), If(DIV = 12, HOSYU9F41B(20), If(DIV = 13, HOSYU9F41B(30), If(DIV = 14, HOSYU9F41B(40), If(DIV = 15, HOSYU9F41B(50), If(DIV = 16, HOSYU9F41B(60), If(DIV = 17, HOSYU10F41B(0), If(DIV = 18, HOSYU10F41B(10), " ")))))))))))))))))).Trim.Replace("'", "''") & "'"
-                                sql = sql & ",'" & If(J0002.Trim <> "", J0002.Substring(0, 2).Trim.Replace("'", "''"), "") & "'"
-                                sql = sql & ",'" & If(J0002.Trim <> "", J0002.Substring(2, 2).Trim.Replace("'", "''"), "") & "'"
-                                sql = sql & ",'" & If(J0002.Trim <> "", J0002.Substring(4, 2).Trim.Replace("'", "''"), "") & "'"
+                                sql = sql & ",'" & If(J0002.Trim <> "", Mid(J0002, 1, 2).Trim.Replace("'", "''"), "") & "'"
+                                sql = sql & ",'" & If(J0002.Trim <> "", Mid(J0002, 3, 2).Trim.Replace("'", "''"), "") & "'"
+                                sql = sql & ",'" & If(J0002.Trim <> "", Mid(J0002, 5, 2).Trim.Replace("'", "''"), "") & "'"
                                 If T08F41B.Trim <> "" And J0002.Trim <> "" Then
                                     sql = sql & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & NENDO & "' AND 区分=2 AND CD='" & J0002.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                                 Else

@@ -202,11 +202,11 @@ Partial Public Class FPDCLASSjH30
                             SQLSTR = SQLSTR & ",J0001 = '" & SqlQuote(KRECCD1.Trim) & "'"
                             ' J0002 to J0004 are fixed two-character slices of the untrimmed code,
                             ' so "3700  " gives "37", "00" and "". A non-blank code shorter than
-                            ' six characters makes Substring throw, which the Catch rethrows. A
+                            ' six characters gives shorter or empty slices. A
                             ' blank code leaves all three empty.
-                            SQLSTR = SQLSTR & ",J0002 = '" & SqlQuote(If(Not KRECCD1.Trim = "", KRECCD1.Substring(0, 2).Trim, "")) & "'"
-                            SQLSTR = SQLSTR & ",J0003 = '" & SqlQuote(If(Not KRECCD1.Trim = "", KRECCD1.Substring(2, 2).Trim, "")) & "'"
-                            SQLSTR = SQLSTR & ",J0004 = '" & SqlQuote(If(Not KRECCD1.Trim = "", KRECCD1.Substring(4, 2).Trim, "")) & "'"
+                            SQLSTR = SQLSTR & ",J0002 = '" & SqlQuote(If(Not KRECCD1.Trim = "", Mid(KRECCD1, 1, 2).Trim, "")) & "'"
+                            SQLSTR = SQLSTR & ",J0003 = '" & SqlQuote(If(Not KRECCD1.Trim = "", Mid(KRECCD1, 3, 2).Trim, "")) & "'"
+                            SQLSTR = SQLSTR & ",J0004 = '" & SqlQuote(If(Not KRECCD1.Trim = "", Mid(KRECCD1, 5, 2).Trim, "")) & "'"
                             ' The business name is looked up only for a non-blank code. Otherwise
                             ' J0010 is written as an empty string.
                             If Not NENDO.Trim = "" And Not KRECCD1.Trim = "" Then
@@ -426,9 +426,9 @@ Partial Public Class FPDCLASSjH30
                                 SQLSTR = SQLSTR & "," & DIV
                                 SQLSTR = SQLSTR & ",'" & SqlQuote(CHKKEY) & "'"
                                 SQLSTR = SQLSTR & ", '" & SqlQuote(KRECCD1.Trim) & "'"
-                                SQLSTR = SQLSTR & ",'" & SqlQuote(If(Not KRECCD1.Trim = "", KRECCD1.Substring(0, 2).Trim, "")) & "'"
-                                SQLSTR = SQLSTR & ",'" & SqlQuote(If(Not KRECCD1.Trim = "", KRECCD1.Substring(2, 2).Trim, "")) & "'"
-                                SQLSTR = SQLSTR & ",'" & SqlQuote(If(Not KRECCD1.Trim = "", KRECCD1.Substring(4, 2).Trim, "")) & "'"
+                                SQLSTR = SQLSTR & ",'" & SqlQuote(If(Not KRECCD1.Trim = "", Mid(KRECCD1, 1, 2).Trim, "")) & "'"
+                                SQLSTR = SQLSTR & ",'" & SqlQuote(If(Not KRECCD1.Trim = "", Mid(KRECCD1, 3, 2).Trim, "")) & "'"
+                                SQLSTR = SQLSTR & ",'" & SqlQuote(If(Not KRECCD1.Trim = "", Mid(KRECCD1, 5, 2).Trim, "")) & "'"
                                 If Not NENDO.Trim = "" And Not KRECCD1.Trim = "" Then
                                     SQLSTR = SQLSTR & ", '" & SqlQuote(Refer("附表事業名", "中名称", "NENDO='" & NENDODATE & "' AND 区分=2 AND CD='" & SqlQuote(KRECCD1.Trim) & "'")) & "'"
                                 Else

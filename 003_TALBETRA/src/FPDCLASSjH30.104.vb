@@ -98,9 +98,9 @@ Partial Public Class FPDCLASSjH30
                             wSQL = wSQL & ",J0001 = '" & QuoteSqlText4(If(wDIV = 46, A46_60(0), If(wDIV = 47, A46_60(9), If(wDIV = 48, A46_60(18), If(wDIV = 49, A46_60(27), If(wDIV = 50, A46_60(36), If(wDIV = 51, A46_60(45), If(wDIV = 52, A46_60(54),
                                           If(wDIV = 53, JW0012_46(0), If(wDIV = 54, JW0012_46(9), If(wDIV = 55, JW0012_46(18), If(wDIV = 56, JW0012_46(27), If(wDIV = 57, JW0012_46(36), If(wDIV = 58, JW0012_46(45), If(wDIV = 59, JW0012_46(54),
                                           If(wDIV = 60, JW0012_47(0), " "))))))))))))))).Trim) & "'"
-                            wSQL = wSQL & ",J0002 = '" & QuoteSqlText4(If(wJ0001_0047.Trim <> "", wJ0001_0047.Substring(0, 2).Trim, "")) & "'"
-                            wSQL = wSQL & ",J0003 = '" & QuoteSqlText4(If(wJ0001_0047.Trim <> "", wJ0001_0047.Substring(2, 2).Trim, "")) & "'"
-                            wSQL = wSQL & ",J0004 = '" & QuoteSqlText4(If(wJ0001_0047.Trim <> "", wJ0001_0047.Substring(4, 2).Trim, "")) & "'"
+                            wSQL = wSQL & ",J0002 = '" & QuoteSqlText4(If(wJ0001_0047.Trim <> "", Mid(wJ0001_0047, 1, 2).Trim, "")) & "'"
+                            wSQL = wSQL & ",J0003 = '" & QuoteSqlText4(If(wJ0001_0047.Trim <> "", Mid(wJ0001_0047, 3, 2).Trim, "")) & "'"
+                            wSQL = wSQL & ",J0004 = '" & QuoteSqlText4(If(wJ0001_0047.Trim <> "", Mid(wJ0001_0047, 5, 2).Trim, "")) & "'"
                             If tFROM.Trim <> "" And wJ0001_0047.Trim <> "" Then
                                 wSQL = wSQL & ",J0010 = '" & QuoteSqlText4(Refer("附表事業名", "中名称", "NENDO='" & wNENDO & "' AND 区分=2 AND CD='" & QuoteSqlText4(wJ0001_0047.Trim) & "'")) & "'"
                             Else
@@ -180,9 +180,9 @@ Partial Public Class FPDCLASSjH30
                                 wSQL = wSQL & ", '" & QuoteSqlText4(If(wDIV = 46, A46_60(0), If(wDIV = 47, A46_60(9), If(wDIV = 48, A46_60(18), If(wDIV = 49, A46_60(27), If(wDIV = 50, A46_60(36), If(wDIV = 51, A46_60(45), If(wDIV = 52, A46_60(54),
                                               If(wDIV = 53, JW0012_46(0), If(wDIV = 54, JW0012_46(9), If(wDIV = 55, JW0012_46(18), If(wDIV = 56, JW0012_46(27), If(wDIV = 57, JW0012_46(36), If(wDIV = 58, JW0012_46(45), If(wDIV = 59, JW0012_46(54),
                                               If(wDIV = 60, JW0012_47(0), " "))))))))))))))).Trim) & "'"
-                                wSQL = wSQL & ",'" & QuoteSqlText4(If(wJ0001_0047.Trim <> "", wJ0001_0047.Substring(0, 2).Trim, "")) & "'"
-                                wSQL = wSQL & ",'" & QuoteSqlText4(If(wJ0001_0047.Trim <> "", wJ0001_0047.Substring(2, 2).Trim, "")) & "'"
-                                wSQL = wSQL & ",'" & QuoteSqlText4(If(wJ0001_0047.Trim <> "", wJ0001_0047.Substring(4, 2).Trim, "")) & "'"
+                                wSQL = wSQL & ",'" & QuoteSqlText4(If(wJ0001_0047.Trim <> "", Mid(wJ0001_0047, 1, 2).Trim, "")) & "'"
+                                wSQL = wSQL & ",'" & QuoteSqlText4(If(wJ0001_0047.Trim <> "", Mid(wJ0001_0047, 3, 2).Trim, "")) & "'"
+                                wSQL = wSQL & ",'" & QuoteSqlText4(If(wJ0001_0047.Trim <> "", Mid(wJ0001_0047, 5, 2).Trim, "")) & "'"
                                 If tFROM.Trim <> "" And wJ0001_0047.Trim <> "" Then
                                     wSQL = wSQL & ", '" & QuoteSqlText4(Refer("附表事業名", "中名称", "NENDO='" & wNENDO & "' AND 区分=2 AND CD='" & QuoteSqlText4(wJ0001_0047.Trim) & "'")) & "'"
                                 Else

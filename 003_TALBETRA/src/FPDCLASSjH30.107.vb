@@ -156,14 +156,13 @@ Partial Public Class FPDCLASSjH30
                                     , If(div = 14, jisyf2rec02(60) _
                                     , If(div = 15, jisyf2rec03(0) _
                                     , " "))))))))))))))).Trim.Replace("'", "''") & "'"            'J0001事業区分
-                            ' These three slices need shomei to be at least six characters
-                            ' long. A non-blank code shorter than that makes Substring throw,
-                            ' and the Catch rethrows it. The slices come from the untrimmed
+                            ' A non-blank code shorter than six characters gives shorter or empty
+                            ' slices. The slices come from the untrimmed
                             ' text, unlike J0001, so a leading space shifts them. For "010203"
                             ' the three columns get "01", "02" and "03".
-                            strsql &= ",J0002 = '" & If(shomei.Trim <> "", shomei.Substring(0, 2).Trim, "").Replace("'", "''") & "'"
-                            strsql &= ",J0003 = '" & If(shomei.Trim <> "", shomei.Substring(2, 2).Trim, "").Replace("'", "''") & "'"
-                            strsql &= ",J0004 = '" & If(shomei.Trim <> "", shomei.Substring(4, 2).Trim, "").Replace("'", "''") & "'"
+                            strsql &= ",J0002 = '" & If(shomei.Trim <> "", Mid(shomei, 1, 2).Trim, "").Replace("'", "''") & "'"
+                            strsql &= ",J0003 = '" & If(shomei.Trim <> "", Mid(shomei, 3, 2).Trim, "").Replace("'", "''") & "'"
+                            strsql &= ",J0004 = '" & If(shomei.Trim <> "", Mid(shomei, 5, 2).Trim, "").Replace("'", "''") & "'"
                             If ymd.Trim <> "" And shomei.Trim <> "" Then
                                 strsql &= ",J0010 = '" & CStr(Refer("附表事業名", "中名称", "NENDO='" & ym & "' AND 区分=2 AND CD='" & shomei.Trim.Replace("'", "''") & "'")).Replace("'", "''") & "'"
                             Else
@@ -388,9 +387,9 @@ Partial Public Class FPDCLASSjH30
                                         , If(div = 14, jisyf2rec02(60) _
                                         , If(div = 15, jisyf2rec03(0) _
                                         , " "))))))))))))))).Trim.Replace("'", "''") & "'"
-                                strsql &= ",'" & If(shomei.Trim <> "", shomei.Substring(0, 2).Trim, "").Replace("'", "''") & "'"
-                                strsql &= ",'" & If(shomei.Trim <> "", shomei.Substring(2, 2).Trim, "").Replace("'", "''") & "'"
-                                strsql &= ",'" & If(shomei.Trim <> "", shomei.Substring(4, 2).Trim, "").Replace("'", "''") & "'"
+                                strsql &= ",'" & If(shomei.Trim <> "", Mid(shomei, 1, 2).Trim, "").Replace("'", "''") & "'"
+                                strsql &= ",'" & If(shomei.Trim <> "", Mid(shomei, 3, 2).Trim, "").Replace("'", "''") & "'"
+                                strsql &= ",'" & If(shomei.Trim <> "", Mid(shomei, 5, 2).Trim, "").Replace("'", "''") & "'"
                                 If ymd.Trim <> "" And shomei.Trim <> "" Then
                                     strsql &= ", '" & CStr(Refer("附表事業名", "中名称", "NENDO='" & ym & "' AND 区分=2 AND CD='" & shomei.Trim.Replace("'", "''") & "'")).Replace("'", "''") & "'"
                                 Else

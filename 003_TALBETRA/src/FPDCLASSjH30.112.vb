@@ -65,9 +65,9 @@ Partial Public Class FPDCLASSjH30
                                 If(CDbl(s様式) = 13, sDATA02(50),
                                 If(CDbl(s様式) = 14, sDATA02(60),
                                 If(CDbl(s様式) = 15, sDATA03(0), " "))))))))))))))).Trim.Replace("'", "''") & "'"
-                            strSQL = strSQL & ",J0002 = '" & If(sJ0002.Trim <> "", sJ0002.Substring(0, 2).Trim.Replace("'", "''"), "") & "'"
-                            strSQL = strSQL & ",J0003 = '" & If(sJ0002.Trim <> "", sJ0002.Substring(2, 2).Trim.Replace("'", "''"), "") & "'"
-                            strSQL = strSQL & ",J0004 = '" & If(sJ0002.Trim <> "", sJ0002.Substring(4, 2).Trim.Replace("'", "''"), "") & "'"
+                            strSQL = strSQL & ",J0002 = '" & If(sJ0002.Trim <> "", Mid(sJ0002, 1, 2).Trim.Replace("'", "''"), "") & "'"
+                            strSQL = strSQL & ",J0003 = '" & If(sJ0002.Trim <> "", Mid(sJ0002, 3, 2).Trim.Replace("'", "''"), "") & "'"
+                            strSQL = strSQL & ",J0004 = '" & If(sJ0002.Trim <> "", Mid(sJ0002, 5, 2).Trim.Replace("'", "''"), "") & "'"
 
                             If strPCA年度.Trim <> "" And sJ0002.Trim <> "" Then
                                 strSQL = strSQL & ",J0010 = '" & If(CStr(Refer("附表事業名", "中名称", "NENDO='" & revKEY2 & "' AND 区分=2 AND CD='" & sJ0002.Trim.Replace("'", "''") & "'")), "").Replace("'", "''") & "'"
@@ -294,9 +294,9 @@ Partial Public Class FPDCLASSjH30
                                     If(CDbl(s様式) = 13, sDATA02(50),
                                     If(CDbl(s様式) = 14, sDATA02(60),
                                     If(CDbl(s様式) = 15, sDATA03(0), " "))))))))))))))).Trim.Replace("'", "''") & "'"
-                                strSQL = strSQL & ",'" & If(sJ0002.Trim <> "", sJ0002.Substring(0, 2).Trim.Replace("'", "''"), "") & "'"
-                                strSQL = strSQL & ",'" & If(sJ0002.Trim <> "", sJ0002.Substring(2, 2).Trim.Replace("'", "''"), "") & "'"
-                                strSQL = strSQL & ",'" & If(sJ0002.Trim <> "", sJ0002.Substring(4, 2).Trim.Replace("'", "''"), "") & "'"
+                                strSQL = strSQL & ",'" & If(sJ0002.Trim <> "", Mid(sJ0002, 1, 2).Trim.Replace("'", "''"), "") & "'"
+                                strSQL = strSQL & ",'" & If(sJ0002.Trim <> "", Mid(sJ0002, 3, 2).Trim.Replace("'", "''"), "") & "'"
+                                strSQL = strSQL & ",'" & If(sJ0002.Trim <> "", Mid(sJ0002, 5, 2).Trim.Replace("'", "''"), "") & "'"
                                 If strPCA年度.Trim <> "" And sJ0002.Trim <> "" Then
                                     strSQL = strSQL & ", '" & If(CStr(Refer("附表事業名", "中名称", "NENDO='" & revKEY2 & "' AND 区分=2 AND CD='" & sJ0002.Trim.Replace("'", "''") & "'")), "").Replace("'", "''") & "'"
                                 Else

@@ -75,9 +75,9 @@ Partial Public Class FPDCLASSjH30
                             SQLSTR += ",DIV = " + WW_調定回数
                             SQLSTR += ",CHKKEY = '" + SqlStrLit(W_J0001) + "'"
                             SQLSTR += ",J0001 = '" + SqlStrLit(If(WW_調定回数 = 31, グループ(0), If(WW_調定回数 = 32, グループ(9), If(WW_調定回数 = 33, グループ(18), If(WW_調定回数 = 34, グループ(27), If(WW_調定回数 = 35, グループ(36), If(WW_調定回数 = 36, グループ(45), If(WW_調定回数 = 37, グループ(54), If(WW_調定回数 = 38, Y07016F_08(0), If(WW_調定回数 = 39, Y07016F_08(9), If(WW_調定回数 = 40, Y07016F_08(18), If(WW_調定回数 = 41, Y07016F_08(27), If(WW_調定回数 = 42, Y07016F_08(36), If(WW_調定回数 = 43, Y07016F_08(45), If(WW_調定回数 = 44, Y07016F_08(54), If(WW_調定回数 = 45, Y07016F_09(0), " "))))))))))))))).Trim) + "'"
-                            SQLSTR += ",J0002 = '" + SqlStrLit(If(W_J0201.Trim <> "", W_J0201.Substring(0, 2).Trim, "")) + "'"
-                            SQLSTR += ",J0003 = '" + SqlStrLit(If(W_J0201.Trim <> "", W_J0201.Substring(2, 2).Trim, "")) + "'"
-                            SQLSTR += ",J0004 = '" + SqlStrLit(If(W_J0201.Trim <> "", W_J0201.Substring(4, 2).Trim, "")) + "'"
+                            SQLSTR += ",J0002 = '" + SqlStrLit(If(W_J0201.Trim <> "", Mid(W_J0201, 1, 2).Trim, "")) + "'"
+                            SQLSTR += ",J0003 = '" + SqlStrLit(If(W_J0201.Trim <> "", Mid(W_J0201, 3, 2).Trim, "")) + "'"
+                            SQLSTR += ",J0004 = '" + SqlStrLit(If(W_J0201.Trim <> "", Mid(W_J0201, 5, 2).Trim, "")) + "'"
                             If WW_YYYYMMDD.Trim <> "" And W_J0201.Trim <> "" Then
                                 SQLSTR += ",J0010 = '" + SqlStrLit(Refer("附表事業名", "中名称", "NENDO='" + WW_NENDO + "' AND 区分=2 AND CD='" + SqlStrLit(W_J0201.Trim) + "'")) + "'"
                             Else
@@ -140,9 +140,9 @@ Partial Public Class FPDCLASSjH30
                                 SQLSTR += "," + WW_調定回数
                                 SQLSTR += ",'" + SqlStrLit(W_J0001) + "'"
                                 SQLSTR += ", '" + SqlStrLit(If(WW_調定回数 = 31, グループ(0), If(WW_調定回数 = 32, グループ(9), If(WW_調定回数 = 33, グループ(18), If(WW_調定回数 = 34, グループ(27), If(WW_調定回数 = 35, グループ(36), If(WW_調定回数 = 36, グループ(45), If(WW_調定回数 = 37, グループ(54), If(WW_調定回数 = 38, Y07016F_08(0), If(WW_調定回数 = 39, Y07016F_08(9), If(WW_調定回数 = 40, Y07016F_08(18), If(WW_調定回数 = 41, Y07016F_08(27), If(WW_調定回数 = 42, Y07016F_08(36), If(WW_調定回数 = 43, Y07016F_08(45), If(WW_調定回数 = 44, Y07016F_08(54), If(WW_調定回数 = 45, Y07016F_09(0), " "))))))))))))))).Trim) + "'"
-                                SQLSTR += ",'" + SqlStrLit(If(W_J0201.Trim <> "", W_J0201.Substring(0, 2).Trim, "")) + "'"
-                                SQLSTR += ",'" + SqlStrLit(If(W_J0201.Trim <> "", W_J0201.Substring(2, 2).Trim, "")) + "'"
-                                SQLSTR += ",'" + SqlStrLit(If(W_J0201.Trim <> "", W_J0201.Substring(4, 2).Trim, "")) + "'"
+                                SQLSTR += ",'" + SqlStrLit(If(W_J0201.Trim <> "", Mid(W_J0201, 1, 2).Trim, "")) + "'"
+                                SQLSTR += ",'" + SqlStrLit(If(W_J0201.Trim <> "", Mid(W_J0201, 3, 2).Trim, "")) + "'"
+                                SQLSTR += ",'" + SqlStrLit(If(W_J0201.Trim <> "", Mid(W_J0201, 5, 2).Trim, "")) + "'"
 
                                 If WW_YYYYMMDD.Trim <> "" And W_J0201.Trim <> "" Then
                                     SQLSTR += ", '" + SqlStrLit(Refer("附表事業名", "中名称", "NENDO='" + WW_NENDO + "' AND 区分=2 AND CD='" + SqlStrLit(W_J0201.Trim) + "'")) + "'"

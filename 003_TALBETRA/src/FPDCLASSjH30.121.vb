@@ -229,11 +229,11 @@ Partial Public Class FPDCLASSjH30
                             dbsy += ",J0001 = '" & SqlLiteralText(WK1.Trim) & "'"
                             ' A non-blank code is split into three two-character parts from the
                             ' untrimmed text. For example, "010203" gives "01", "02" and "03". A
-                            ' non-blank code shorter than six characters makes Substring throw,
-                            ' and the catch below rethrows it.
-                            dbsy += ",J0002 = '" & SqlLiteralText(If(WK1.Trim <> "", WK1.Substring(0, 2).Trim, "")) & "'"
-                            dbsy += ",J0003 = '" & SqlLiteralText(If(WK1.Trim <> "", WK1.Substring(2, 2).Trim, "")) & "'"
-                            dbsy += ",J0004 = '" & SqlLiteralText(If(WK1.Trim <> "", WK1.Substring(4, 2).Trim, "")) & "'"
+                            ' non-blank code shorter than six characters gives shorter or empty
+                            ' parts.
+                            dbsy += ",J0002 = '" & SqlLiteralText(If(WK1.Trim <> "", Mid(WK1, 1, 2).Trim, "")) & "'"
+                            dbsy += ",J0003 = '" & SqlLiteralText(If(WK1.Trim <> "", Mid(WK1, 3, 2).Trim, "")) & "'"
+                            dbsy += ",J0004 = '" & SqlLiteralText(If(WK1.Trim <> "", Mid(WK1, 5, 2).Trim, "")) & "'"
 
                             ' tuki is never blank here, so only a blank code leads to an empty
                             ' name.
@@ -346,9 +346,9 @@ Partial Public Class FPDCLASSjH30
                                 dbsy += ",'" & SqlLiteralText(p_CHKKEY) & "'"
 
                                 dbsy += ", '" & SqlLiteralText(WK1.Trim) & "'"
-                                dbsy += ",'" & SqlLiteralText(If(WK1.Trim <> "", WK1.Substring(0, 2).Trim, "")) & "'"
-                                dbsy += ",'" & SqlLiteralText(If(WK1.Trim <> "", WK1.Substring(2, 2).Trim, "")) & "'"
-                                dbsy += ",'" & SqlLiteralText(If(WK1.Trim <> "", WK1.Substring(4, 2).Trim, "")) & "'"
+                                dbsy += ",'" & SqlLiteralText(If(WK1.Trim <> "", Mid(WK1, 1, 2).Trim, "")) & "'"
+                                dbsy += ",'" & SqlLiteralText(If(WK1.Trim <> "", Mid(WK1, 3, 2).Trim, "")) & "'"
+                                dbsy += ",'" & SqlLiteralText(If(WK1.Trim <> "", Mid(WK1, 5, 2).Trim, "")) & "'"
 
                                 If tuki.Trim <> "" And WK1.Trim <> "" Then
                                     ' The same name lookup as the update, so inserted and updated

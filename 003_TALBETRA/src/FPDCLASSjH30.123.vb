@@ -97,11 +97,11 @@ Partial Public Class FPDCLASSjH30
                             '事業名称
                             strSQL += ",J0001 = '" & SqlText(If(str月 = 31, rEcord31Data(0), If(str月 = 32, rEcord31Data(9), If(str月 = 33, rEcord31Data(18), If(str月 = 34, rEcord31Data(27), If(str月 = 35, rEcord31Data(36), If(str月 = 36, rEcord31Data(45), If(str月 = 37, rEcord31Data(54), If(str月 = 38, rEcord32Data(0), If(str月 = 39, rEcord32Data(9), If(str月 = 40, rEcord32Data(18), If(str月 = 41, rEcord32Data(27), If(str月 = 42, rEcord32Data(36), If(str月 = 43, rEcord32Data(45), If(str月 = 44, rEcord32Data(54), If(str月 = 45, rEcord33Data(0), " "))))))))))))))).Trim) & "'"
                             '分類
-                            strSQL += ",J0002 = '" & SqlText(If(rcrd.Trim <> "", rcrd.Substring(0, 2).Trim, "")) & "'"
+                            strSQL += ",J0002 = '" & SqlText(If(rcrd.Trim <> "", Mid(rcrd, 1, 2).Trim, "")) & "'"
                             '節
-                            strSQL += ",J0003 = '" & SqlText(If(rcrd.Trim <> "", rcrd.Substring(2, 2).Trim, "")) & "'"
+                            strSQL += ",J0003 = '" & SqlText(If(rcrd.Trim <> "", Mid(rcrd, 3, 2).Trim, "")) & "'"
                             '項
-                            strSQL += ",J0004 = '" & SqlText(If(rcrd.Trim <> "", rcrd.Substring(4, 2).Trim, "")) & "'"
+                            strSQL += ",J0004 = '" & SqlText(If(rcrd.Trim <> "", Mid(rcrd, 5, 2).Trim, "")) & "'"
                             '目()
                             If NENDO1.Trim <> "" And rcrd.Trim <> "" Then
                                 ' Middle name from 附表事業名 for this year with 区分=2, looked up by the
@@ -186,11 +186,11 @@ Partial Public Class FPDCLASSjH30
                                 '事業名称
                                 strSQL += ", '" & SqlText(If(str月 = 31, rEcord31Data(0), If(str月 = 32, rEcord31Data(9), If(str月 = 33, rEcord31Data(18), If(str月 = 34, rEcord31Data(27), If(str月 = 35, rEcord31Data(36), If(str月 = 36, rEcord31Data(45), If(str月 = 37, rEcord31Data(54), If(str月 = 38, rEcord32Data(0), If(str月 = 39, rEcord32Data(9), If(str月 = 40, rEcord32Data(18), If(str月 = 41, rEcord32Data(27), If(str月 = 42, rEcord32Data(36), If(str月 = 43, rEcord32Data(45), If(str月 = 44, rEcord32Data(54), If(str月 = 45, rEcord33Data(0), " "))))))))))))))).Trim) & "'"
                                 '分類
-                                strSQL += ",'" & SqlText(If(rcrd.Trim <> "", rcrd.Substring(0, 2).Trim, "")) & "'"
+                                strSQL += ",'" & SqlText(If(rcrd.Trim <> "", Mid(rcrd, 1, 2).Trim, "")) & "'"
                                 '節
-                                strSQL += ",'" & SqlText(If(rcrd.Trim <> "", rcrd.Substring(2, 2).Trim, "")) & "'"
+                                strSQL += ",'" & SqlText(If(rcrd.Trim <> "", Mid(rcrd, 3, 2).Trim, "")) & "'"
                                 '項
-                                strSQL += ",'" & SqlText(If(rcrd.Trim <> "", rcrd.Substring(4, 2).Trim, "")) & "'"
+                                strSQL += ",'" & SqlText(If(rcrd.Trim <> "", Mid(rcrd, 5, 2).Trim, "")) & "'"
                                 '目()
                                 If NENDO1.Trim <> "" And rcrd.Trim <> "" Then
                                     strSQL += ", '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & strnen & "' AND 区分=2 AND CD='" & SqlText(rcrd.Trim) & "'")) & "'"

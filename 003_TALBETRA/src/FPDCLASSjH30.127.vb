@@ -236,12 +236,12 @@ Partial Public Class FPDCLASSjH30
                                                           If(DIV = 30, JISY07FD2(0), " "))))))))))))))).Trim) + "'"
                             ' A non-blank code is split into three two-character parts, and each
                             ' part is trimmed. For example, "A0B1C2" gives "A0", "B1" and "C2". A
-                            ' non-blank code shorter than six characters makes Substring throw,
-                            ' which aborts the whole run. A blank code leaves all three parts
+                            ' non-blank code shorter than six characters gives shorter or empty
+                            ' parts. A blank code leaves all three parts
                             ' empty.
-                            str = str + ",J0002 = '" + EscapeSqlText(If(J0001.Trim <> "", J0001.Substring(0, 2).Trim, "")) + "'"
-                            str = str + ",J0003 = '" + EscapeSqlText(If(J0001.Trim <> "", J0001.Substring(2, 2).Trim, "")) + "'"
-                            str = str + ",J0004 = '" + EscapeSqlText(If(J0001.Trim <> "", J0001.Substring(4, 2).Trim, "")) + "'"
+                            str = str + ",J0002 = '" + EscapeSqlText(If(J0001.Trim <> "", Mid(J0001, 1, 2).Trim, "")) + "'"
+                            str = str + ",J0003 = '" + EscapeSqlText(If(J0001.Trim <> "", Mid(J0001, 3, 2).Trim, "")) + "'"
+                            str = str + ",J0004 = '" + EscapeSqlText(If(J0001.Trim <> "", Mid(J0001, 5, 2).Trim, "")) + "'"
                             ' The name comes from 附表事業名 for the same year, 区分=2 and this code.
                             ' Without a code the lookup is skipped and the name is written as an
                             ' empty string.
@@ -459,9 +459,9 @@ Partial Public Class FPDCLASSjH30
                                                         If(DIV = 30, JISY07FD2(0), " "))))))))))))))).Trim) + "'"
                                 ' The same six-character split as the update. It carries the same
                                 ' length requirement for non-blank codes.
-                                str = str + ",'" + EscapeSqlText(If(J0001.Trim <> "", J0001.Substring(0, 2).Trim, "")) + "'"
-                                str = str + ",'" + EscapeSqlText(If(J0001.Trim <> "", J0001.Substring(2, 2).Trim, "")) + "'"
-                                str = str + ",'" + EscapeSqlText(If(J0001.Trim <> "", J0001.Substring(4, 2).Trim, "")) + "'"
+                                str = str + ",'" + EscapeSqlText(If(J0001.Trim <> "", Mid(J0001, 1, 2).Trim, "")) + "'"
+                                str = str + ",'" + EscapeSqlText(If(J0001.Trim <> "", Mid(J0001, 3, 2).Trim, "")) + "'"
+                                str = str + ",'" + EscapeSqlText(If(J0001.Trim <> "", Mid(J0001, 5, 2).Trim, "")) + "'"
                                 ' The name lookup is the same as in the update, with the code
                                 ' trimmed before it is matched.
                                 If CALCNEN.Trim <> "" And J0001.Trim <> "" Then

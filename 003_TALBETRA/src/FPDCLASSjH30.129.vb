@@ -85,12 +85,12 @@ Partial Public Class FPDCLASSjH30
                                               If(中分類コード = 49, work46(27), If(中分類コード = 50, work46(36), If(中分類コード = 51, work46(45), If(中分類コード = 52, work46(54),
                                               If(中分類コード = 53, work11(0), If(中分類コード = 54, work11(9), If(中分類コード = 55, work11(18), If(中分類コード = 56, work11(27),
                                               If(中分類コード = 57, work11(36), If(中分類コード = 58, work11(45), If(中分類コード = 59, work11(54), If(中分類コード = 60, work12(0), " "))))))))))))))).Trim) & "'"
-                            ' A non-blank code must be at least six characters, otherwise
-                            ' Substring throws. "123456" splits into J0002 "12", J0003 "34" and
+                            ' A non-blank code shorter than six characters gives shorter or empty
+                            ' parts. "123456" splits into J0002 "12", J0003 "34" and
                             ' J0004 "56".
-                            SQLSTRING &= ",J0002 = '" & Y07021F14SqlText(If(WorkJ0002.Trim <> "", WorkJ0002.Substring(0, 2).Trim, "")) & "'"
-                            SQLSTRING &= ",J0003 = '" & Y07021F14SqlText(If(WorkJ0002.Trim <> "", WorkJ0002.Substring(2, 2).Trim, "")) & "'"
-                            SQLSTRING &= ",J0004 = '" & Y07021F14SqlText(If(WorkJ0002.Trim <> "", WorkJ0002.Substring(4, 2).Trim, "")) & "'"
+                            SQLSTRING &= ",J0002 = '" & Y07021F14SqlText(If(WorkJ0002.Trim <> "", Mid(WorkJ0002, 1, 2).Trim, "")) & "'"
+                            SQLSTRING &= ",J0003 = '" & Y07021F14SqlText(If(WorkJ0002.Trim <> "", Mid(WorkJ0002, 3, 2).Trim, "")) & "'"
+                            SQLSTRING &= ",J0004 = '" & Y07021F14SqlText(If(WorkJ0002.Trim <> "", Mid(WorkJ0002, 5, 2).Trim, "")) & "'"
                             ' 統計年度 is always eight characters here, so only a blank code selects
                             ' the empty J0010. The name comes from 附表事業名 with 区分=2 for this year
                             ' and code.
@@ -189,9 +189,9 @@ Partial Public Class FPDCLASSjH30
                                                   If(中分類コード = 49, work46(27), If(中分類コード = 50, work46(36), If(中分類コード = 51, work46(45), If(中分類コード = 52, work46(54),
                                                   If(中分類コード = 53, work11(0), If(中分類コード = 54, work11(9), If(中分類コード = 55, work11(18), If(中分類コード = 56, work11(27),
                                                   If(中分類コード = 57, work11(36), If(中分類コード = 58, work11(45), If(中分類コード = 59, work11(54), If(中分類コード = 60, work12(0), " "))))))))))))))).Trim) & "'"
-                                SQLSTRING &= ",'" & Y07021F14SqlText(If(WorkJ0002.Trim <> "", WorkJ0002.Substring(0, 2).Trim, "")) & "'"
-                                SQLSTRING &= ",'" & Y07021F14SqlText(If(WorkJ0002.Trim <> "", WorkJ0002.Substring(2, 2).Trim, "")) & "'"
-                                SQLSTRING &= ",'" & Y07021F14SqlText(If(WorkJ0002.Trim <> "", WorkJ0002.Substring(4, 2).Trim, "")) & "'"
+                                SQLSTRING &= ",'" & Y07021F14SqlText(If(WorkJ0002.Trim <> "", Mid(WorkJ0002, 1, 2).Trim, "")) & "'"
+                                SQLSTRING &= ",'" & Y07021F14SqlText(If(WorkJ0002.Trim <> "", Mid(WorkJ0002, 3, 2).Trim, "")) & "'"
+                                SQLSTRING &= ",'" & Y07021F14SqlText(If(WorkJ0002.Trim <> "", Mid(WorkJ0002, 5, 2).Trim, "")) & "'"
                                 ' The UPDATE trims the code before the name lookup, as the
                                 ' INSERT does.
                                 If 統計年度.Trim <> "" And WorkJ0002.Trim <> "" Then SQLSTRING &= ", '" & Y07021F14SqlText(Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & Y07021F14SqlText(WorkJ0002.Trim) & "'")) & "'" Else SQLSTRING &= ",''"

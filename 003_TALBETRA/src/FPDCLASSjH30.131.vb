@@ -114,12 +114,11 @@ Partial Public Class FPDCLASSjH30
                             SQL = SQL & ",J0001 = '" & Replace(JISYFDW2J0009.Trim, "'", "''") & "'"
                             ' J0002 to J0004 are the two-character slices at 0, 2 and 4 of the
                             ' untrimmed code, so "010203" gives "01", "02" and "03". A non-blank
-                            ' code shorter than six characters makes Substring throw, which ends
-                            ' the whole run through the Catch below. A leading space shifts every
+                            ' code shorter than six characters gives shorter or empty slices. A leading space shifts every
                             ' slice by one.
-                            SQL = SQL & ",J0002 = '" & Replace(If(JISYFDW2J0009.Trim <> "", JISYFDW2J0009.Substring(0, 2).Trim, ""), "'", "''") & "'"
-                            SQL = SQL & ",J0003 = '" & Replace(If(JISYFDW2J0009.Trim <> "", JISYFDW2J0009.Substring(2, 2).Trim, ""), "'", "''") & "'"
-                            SQL = SQL & ",J0004 = '" & Replace(If(JISYFDW2J0009.Trim <> "", JISYFDW2J0009.Substring(4, 2).Trim, ""), "'", "''") & "'"
+                            SQL = SQL & ",J0002 = '" & Replace(If(JISYFDW2J0009.Trim <> "", Mid(JISYFDW2J0009, 1, 2).Trim, ""), "'", "''") & "'"
+                            SQL = SQL & ",J0003 = '" & Replace(If(JISYFDW2J0009.Trim <> "", Mid(JISYFDW2J0009, 3, 2).Trim, ""), "'", "''") & "'"
+                            SQL = SQL & ",J0004 = '" & Replace(If(JISYFDW2J0009.Trim <> "", Mid(JISYFDW2J0009, 5, 2).Trim, ""), "'", "''") & "'"
                             ' strBufNen is never blank, so only the code decides whether the name
                             ' is looked up. A blank code writes an empty name.
                             If Not strBufNen.Trim = "" And Not JISYFDW2J0009.Trim = "" Then
@@ -345,9 +344,9 @@ Partial Public Class FPDCLASSjH30
                                                               , If(castDIV = 30, JISYFDW2RE07(0) _
                                                               , " "))))))))))))))).Trim, "'", "''") _
                                                               & "'"
-                                SQL = SQL & ",'" & Replace(If(JISYFDW2J0009.Trim <> "", JISYFDW2J0009.Substring(0, 2).Trim, ""), "'", "''") & "'"
-                                SQL = SQL & ",'" & Replace(If(JISYFDW2J0009.Trim <> "", JISYFDW2J0009.Substring(2, 2).Trim, ""), "'", "''") & "'"
-                                SQL = SQL & ",'" & Replace(If(JISYFDW2J0009.Trim <> "", JISYFDW2J0009.Substring(4, 2).Trim, ""), "'", "''") & "'"
+                                SQL = SQL & ",'" & Replace(If(JISYFDW2J0009.Trim <> "", Mid(JISYFDW2J0009, 1, 2).Trim, ""), "'", "''") & "'"
+                                SQL = SQL & ",'" & Replace(If(JISYFDW2J0009.Trim <> "", Mid(JISYFDW2J0009, 3, 2).Trim, ""), "'", "''") & "'"
+                                SQL = SQL & ",'" & Replace(If(JISYFDW2J0009.Trim <> "", Mid(JISYFDW2J0009, 5, 2).Trim, ""), "'", "''") & "'"
                                 If Not strBufNen.Trim = "" And Not JISYFDW2J0009.Trim = "" Then
                                     SQL = SQL & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & strupNen & "' AND 区分=2 AND CD='" & Replace(JISYFDW2J0009.Trim, "'", "''") & "'"), "'", "''") & "'"
                                 Else

@@ -95,13 +95,13 @@ Partial Public Class FPDCLASSjH30
                             KeyValue = KeyValue & ",DIV = " & カウンタ
                             KeyValue = KeyValue & ",CHKKEY = " & "'" & CHKKEY & "'"
                             KeyValue = KeyValue & ",J0001 = '" & If(hcd = 31, TMPデータ(0), If(hcd = 32, TMPデータ(9), If(hcd = 33, TMPデータ(18), If(hcd = 34, TMPデータ(27), If(hcd = 35, TMPデータ(36), If(hcd = 36, TMPデータ(45), If(hcd = 37, TMPデータ(54), If(hcd = 38, TMPデータ2(0), If(hcd = 39, TMPデータ2(9), If(hcd = 40, TMPデータ2(18), If(hcd = 41, TMPデータ2(27), If(hcd = 42, TMPデータ2(36), If(hcd = 43, TMPデータ2(45), If(hcd = 44, TMPデータ2(54), If(hcd = 45, TMPデータ3(0), " "))))))))))))))).ToString.Trim.Replace("'", "''") & "'"
-                            ' A nonblank code must have at least six characters, or Substring
-                            ' throws and the whole run fails through the catch. The pieces are cut
+                            ' A nonblank code shorter than six characters gives shorter or empty
+                            ' pieces. The pieces are cut
                             ' from the untrimmed code, so "123456" gives 12, 34 and 56, but a
                             ' leading space shifts every piece.
-                            KeyValue = KeyValue & ",J0002 = '" & If(J0010.Trim <> "", J0010.Substring(0, 2).Trim.Replace("'", "''"), "") & "'"
-                            KeyValue = KeyValue & ",J0003 = '" & If(J0010.Trim <> "", J0010.Substring(2, 2).Trim.Replace("'", "''"), "") & "'"
-                            KeyValue = KeyValue & ",J0004 = '" & If(J0010.Trim <> "", J0010.Substring(4, 2).Trim.Replace("'", "''"), "") & "'"
+                            KeyValue = KeyValue & ",J0002 = '" & If(J0010.Trim <> "", Mid(J0010, 1, 2).Trim.Replace("'", "''"), "") & "'"
+                            KeyValue = KeyValue & ",J0003 = '" & If(J0010.Trim <> "", Mid(J0010, 3, 2).Trim.Replace("'", "''"), "") & "'"
+                            KeyValue = KeyValue & ",J0004 = '" & If(J0010.Trim <> "", Mid(J0010, 5, 2).Trim.Replace("'", "''"), "") & "'"
                             ' The business name comes from 附表事業名 (中名称, 区分=2) for this year and
                             ' code. With a blank code, J0010 is left empty.
                             If 日付.Trim <> "" And J0010.Trim <> "" Then
@@ -166,9 +166,9 @@ Partial Public Class FPDCLASSjH30
                                 KeyValue = KeyValue & "," & カウンタ
                                 KeyValue = KeyValue & "," & "'" & CHKKEY & "'"
                                 KeyValue = KeyValue & ", '" & If(hcd = 31, TMPデータ(0), If(hcd = 32, TMPデータ(9), If(hcd = 33, TMPデータ(18), If(hcd = 34, TMPデータ(27), If(hcd = 35, TMPデータ(36), If(hcd = 36, TMPデータ(45), If(hcd = 37, TMPデータ(54), If(hcd = 38, TMPデータ2(0), If(hcd = 39, TMPデータ2(9), If(hcd = 40, TMPデータ2(18), If(hcd = 41, TMPデータ2(27), If(hcd = 42, TMPデータ2(36), If(hcd = 43, TMPデータ2(45), If(hcd = 44, TMPデータ2(54), If(hcd = 45, TMPデータ3(0), " "))))))))))))))).ToString.Trim.Replace("'", "''") & "'"
-                                KeyValue = KeyValue & ",'" & If(J0010.Trim <> "", J0010.Substring(0, 2).Trim.Replace("'", "''"), "") & "'"
-                                KeyValue = KeyValue & ",'" & If(J0010.Trim <> "", J0010.Substring(2, 2).Trim.Replace("'", "''"), "") & "'"
-                                KeyValue = KeyValue & ",'" & If(J0010.Trim <> "", J0010.Substring(4, 2).Trim.Replace("'", "''"), "") & "'"
+                                KeyValue = KeyValue & ",'" & If(J0010.Trim <> "", Mid(J0010, 1, 2).Trim.Replace("'", "''"), "") & "'"
+                                KeyValue = KeyValue & ",'" & If(J0010.Trim <> "", Mid(J0010, 3, 2).Trim.Replace("'", "''"), "") & "'"
+                                KeyValue = KeyValue & ",'" & If(J0010.Trim <> "", Mid(J0010, 5, 2).Trim.Replace("'", "''"), "") & "'"
                                 If 日付.Trim <> "" And J0010.Trim <> "" Then
                                     KeyValue = KeyValue & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO=" & "'" & 年度2 & "'" & " AND 区分=2 AND CD=" & "'" & J0010.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                                 Else

@@ -118,12 +118,11 @@ Partial Public Class FPDCLASSjH30
                                                 If(件数 = 53, JW2(0), If(件数 = 54, JW2(9), If(件数 = 55, JW2(18), If(件数 = 56, JW2(27), If(件数 = 57, JW2(36), If(件数 = 58, JW2(45), If(件数 = 59, JW2(54),
                                                 If(件数 = 60, JW3(0), " "))))))))))))))).Trim.Replace("'", "''") & "'"
                             ' The code is split into three two-character parts taken from the
-                            ' untrimmed value. Any non-blank code must therefore be at least six
-                            ' characters long. A shorter one throws here and ends the whole run
-                            ' through the Catch. For "010203" the parts are "01", "02" and "03".
-                            sSql = sSql & ",J0002 = " & "'" & If(事業分類コード.Trim <> "", 事業分類コード.Substring(0, 2).Trim.Replace("'", "''"), "") & "'"
-                            sSql = sSql & ",J0003 = " & "'" & If(事業分類コード.Trim <> "", 事業分類コード.Substring(2, 2).Trim.Replace("'", "''"), "") & "'"
-                            sSql = sSql & ",J0004 = " & "'" & If(事業分類コード.Trim <> "", 事業分類コード.Substring(4, 2).Trim.Replace("'", "''"), "") & "'"
+                            ' untrimmed value. A non-blank code shorter than six characters gives
+                            ' shorter or empty parts. For "010203" the parts are "01", "02" and "03".
+                            sSql = sSql & ",J0002 = " & "'" & If(事業分類コード.Trim <> "", Mid(事業分類コード, 1, 2).Trim.Replace("'", "''"), "") & "'"
+                            sSql = sSql & ",J0003 = " & "'" & If(事業分類コード.Trim <> "", Mid(事業分類コード, 3, 2).Trim.Replace("'", "''"), "") & "'"
+                            sSql = sSql & ",J0004 = " & "'" & If(事業分類コード.Trim <> "", Mid(事業分類コード, 5, 2).Trim.Replace("'", "''"), "") & "'"
                             ' ﾃﾞﾌｫﾙﾄ年度 is never blank here, so in practice only a blank code leads
                             ' to an empty J0010.
                             If ﾃﾞﾌｫﾙﾄ年度.Trim <> "" And 事業分類コード.Trim <> "" Then
@@ -331,9 +330,9 @@ Partial Public Class FPDCLASSjH30
                                                 If(件数 = 53, JW2(0), If(件数 = 54, JW2(9), If(件数 = 55, JW2(18), If(件数 = 56, JW2(27), If(件数 = 57, JW2(36), If(件数 = 58, JW2(45), If(件数 = 59, JW2(54),
                                                 If(件数 = 60, JW3(0), " "))))))))))))))).Trim.Replace("'", "''") & "'"
 
-                                sSql = sSql & "," & "'" & If(事業分類コード.Trim <> "", 事業分類コード.Substring(0, 2).Trim.Replace("'", "''"), "") & "'"
-                                sSql = sSql & "," & "'" & If(事業分類コード.Trim <> "", 事業分類コード.Substring(2, 2).Trim.Replace("'", "''"), "") & "'"
-                                sSql = sSql & "," & "'" & If(事業分類コード.Trim <> "", 事業分類コード.Substring(4, 2).Trim.Replace("'", "''"), "") & "'"
+                                sSql = sSql & "," & "'" & If(事業分類コード.Trim <> "", Mid(事業分類コード, 1, 2).Trim.Replace("'", "''"), "") & "'"
+                                sSql = sSql & "," & "'" & If(事業分類コード.Trim <> "", Mid(事業分類コード, 3, 2).Trim.Replace("'", "''"), "") & "'"
+                                sSql = sSql & "," & "'" & If(事業分類コード.Trim <> "", Mid(事業分類コード, 5, 2).Trim.Replace("'", "''"), "") & "'"
                                 If ﾃﾞﾌｫﾙﾄ年度.Trim <> "" And 事業分類コード.Trim <> "" Then
                                     ' The code is trimmed before the lookup here.
                                     sSql = sSql & ", " & "'" & Replace(Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & 事業分類コード.Trim.Replace("'", "''") & "'"), "'", "''") & "'"

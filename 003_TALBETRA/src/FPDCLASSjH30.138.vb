@@ -87,13 +87,12 @@ Partial Public Class FPDCLASSjH30
                             SQLWK = SQLWK & ",KBN = '" & SqlEscapeF12(g区分) & "'"
                             SQLWK = SQLWK & ",CHKKEY = '" & SqlEscapeF12(KeyValue) & "'"
                             SQLWK = SQLWK & ",J0001 = '" & SqlEscapeF12(JigyoCd.Trim) & "'"                   '事業コード
-                            ' A non-blank code must be at least six characters long. It splits
-                            ' into three two-character parts, so "010203" gives "01", "02" and
-                            ' "03". A shorter code throws, and the whole call fails through the
-                            ' Catch.
-                            SQLWK = SQLWK & ",J0002 = '" & SqlEscapeF12(If(JigyoCd.Trim <> "", JigyoCd.Substring(0, 2).Trim, "")) & "'"                   '大項目
-                            SQLWK = SQLWK & ",J0003 = '" & SqlEscapeF12(If(JigyoCd.Trim <> "", JigyoCd.Substring(2, 2).Trim, "")) & "'"                   '中項目
-                            SQLWK = SQLWK & ",J0004 = '" & SqlEscapeF12(If(JigyoCd.Trim <> "", JigyoCd.Substring(4, 2).Trim, "")) & "'"                   '小項目
+                            ' A non-blank code splits into three two-character parts, so "010203"
+                            ' gives "01", "02" and "03". A shorter code gives shorter or empty
+                            ' parts.
+                            SQLWK = SQLWK & ",J0002 = '" & SqlEscapeF12(If(JigyoCd.Trim <> "", Mid(JigyoCd, 1, 2).Trim, "")) & "'"                   '大項目
+                            SQLWK = SQLWK & ",J0003 = '" & SqlEscapeF12(If(JigyoCd.Trim <> "", Mid(JigyoCd, 3, 2).Trim, "")) & "'"                   '中項目
+                            SQLWK = SQLWK & ",J0004 = '" & SqlEscapeF12(If(JigyoCd.Trim <> "", Mid(JigyoCd, 5, 2).Trim, "")) & "'"                   '小項目
                             ' DtYMD is always an eight-character date here, so only a blank code
                             ' skips the name lookup.
                             If DtYMD.Trim <> "" And JigyoCd.Trim <> "" Then
@@ -166,9 +165,9 @@ Partial Public Class FPDCLASSjH30
                                 SQLWK = SQLWK & ", '" & SqlEscapeF12(WK_KBN) & "'"
                                 SQLWK = SQLWK & ",'" & SqlEscapeF12(KeyValue) & "'"
                                 SQLWK = SQLWK & ", '" & SqlEscapeF12(JigyoCd.Trim) & "'"                  '事業コード
-                                SQLWK = SQLWK & ",'" & SqlEscapeF12(If(JigyoCd.Trim <> "", JigyoCd.Substring(0, 2).Trim, "")) & "'"                   '大項目
-                                SQLWK = SQLWK & ",'" & SqlEscapeF12(If(JigyoCd.Trim <> "", JigyoCd.Substring(2, 2).Trim, "")) & "'"                   '中項目
-                                SQLWK = SQLWK & ",'" & SqlEscapeF12(If(JigyoCd.Trim <> "", JigyoCd.Substring(4, 2).Trim, "")) & "'"                   '小項目
+                                SQLWK = SQLWK & ",'" & SqlEscapeF12(If(JigyoCd.Trim <> "", Mid(JigyoCd, 1, 2).Trim, "")) & "'"                   '大項目
+                                SQLWK = SQLWK & ",'" & SqlEscapeF12(If(JigyoCd.Trim <> "", Mid(JigyoCd, 3, 2).Trim, "")) & "'"                   '中項目
+                                SQLWK = SQLWK & ",'" & SqlEscapeF12(If(JigyoCd.Trim <> "", Mid(JigyoCd, 5, 2).Trim, "")) & "'"                   '小項目
                                 If DtYMD.Trim <> "" And JigyoCd.Trim <> "" Then
                                     SQLWK = SQLWK & ", '" & SqlEscapeF12(Refer("附表事業名", "中名称", "NENDO='" & WK_NENDO & "' AND 区分=2 AND CD='" & SqlEscapeF12(JigyoCd.Trim) & "'")) & "'"                  '事業名称 
                                 Else

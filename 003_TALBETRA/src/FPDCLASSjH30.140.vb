@@ -157,11 +157,10 @@ Partial Public Class FPDCLASSjH30
                             ' The code is split into three two-character parts for J0002 to J0004,
                             ' so "112233" gives "11", "22" and "33". Positions count from the
                             ' untrimmed text, so a leading space shifts every part. A non-blank
-                            ' code shorter than six characters makes Substring throw, and that
-                            ' aborts the whole run through the Catch below.
-                            sSQL = sSQL & ",J0002 = '" & If(event_cd.Trim <> "", event_cd.Substring(0, 2).Trim, "").Replace("'", "''") & "'"
-                            sSQL = sSQL & ",J0003 = '" & If(event_cd.Trim <> "", event_cd.Substring(2, 2).Trim, "").Replace("'", "''") & "'"
-                            sSQL = sSQL & ",J0004 = '" & If(event_cd.Trim <> "", event_cd.Substring(4, 2).Trim, "").Replace("'", "''") & "'"
+                            ' code shorter than six characters gives shorter or empty parts.
+                            sSQL = sSQL & ",J0002 = '" & If(event_cd.Trim <> "", Mid(event_cd, 1, 2).Trim, "").Replace("'", "''") & "'"
+                            sSQL = sSQL & ",J0003 = '" & If(event_cd.Trim <> "", Mid(event_cd, 3, 2).Trim, "").Replace("'", "''") & "'"
+                            sSQL = sSQL & ",J0004 = '" & If(event_cd.Trim <> "", Mid(event_cd, 5, 2).Trim, "").Replace("'", "''") & "'"
                             If work11.Trim <> "" And event_cd.Trim <> "" Then
                                 ' The name is looked up by full date text, 区分=2 and the code.
                                 ' Appending "" turns a missing result into an empty string before
@@ -425,9 +424,9 @@ Partial Public Class FPDCLASSjH30
 
                                 ' Same three-part split of the code as J0002 to J0004 above, with
                                 ' the same six-character minimum.
-                                sSQL = sSQL & ",'" & If(event_cd.Trim <> "", event_cd.Substring(0, 2).Trim, "").Replace("'", "''") & "'"
-                                sSQL = sSQL & ",'" & If(event_cd.Trim <> "", event_cd.Substring(2, 2).Trim, "").Replace("'", "''") & "'"
-                                sSQL = sSQL & ",'" & If(event_cd.Trim <> "", event_cd.Substring(4, 2).Trim, "").Replace("'", "''") & "'"
+                                sSQL = sSQL & ",'" & If(event_cd.Trim <> "", Mid(event_cd, 1, 2).Trim, "").Replace("'", "''") & "'"
+                                sSQL = sSQL & ",'" & If(event_cd.Trim <> "", Mid(event_cd, 3, 2).Trim, "").Replace("'", "''") & "'"
+                                sSQL = sSQL & ",'" & If(event_cd.Trim <> "", Mid(event_cd, 5, 2).Trim, "").Replace("'", "''") & "'"
                                 If work11.Trim <> "" And event_cd.Trim <> "" Then
                                     ' The code is trimmed here before the lookup.
                                     sSQL = sSQL & ", '" & (Refer("附表事業名", "中名称", "NENDO='" & w_date & "'" & " AND 区分=2" & " AND CD='" & event_cd.Trim.Replace("'", "''") & "'") & "").Replace("'", "''") & "'"

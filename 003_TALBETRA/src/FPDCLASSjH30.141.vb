@@ -169,11 +169,11 @@ Partial Public Class FPDCLASSjH30
                                 If(s施設名Cd = 36, str様式08(9), " ")))))))))))))))))).Trim().Replace("'", "''") & "'"
 
                             'U0002(NO2-1)    事業所コード 1桁目
-                            strSQL = strSQL & ",J0002 = '" & If(str附表.Trim() <> "", str附表.Substring(0, 2).Trim(), "").Replace("'", "''") & "'"
+                            strSQL = strSQL & ",J0002 = '" & If(str附表.Trim() <> "", Mid(str附表, 1, 2).Trim(), "").Replace("'", "''") & "'"
                             'U0003(NO2-2)    事業所コード 2桁目
-                            strSQL = strSQL & ",J0003 = '" & If(str附表.Trim() <> "", str附表.Substring(2, 2).Trim(), "").Replace("'", "''") & "'"
+                            strSQL = strSQL & ",J0003 = '" & If(str附表.Trim() <> "", Mid(str附表, 3, 2).Trim(), "").Replace("'", "''") & "'"
                             'U0004(NO2-3)    事業所コード 3桁目
-                            strSQL = strSQL & ",J0004 = '" & If(str附表.Trim() <> "", str附表.Substring(4, 2).Trim(), "").Replace("'", "''") & "'"
+                            strSQL = strSQL & ",J0004 = '" & If(str附表.Trim() <> "", Mid(str附表, 5, 2).Trim(), "").Replace("'", "''") & "'"
                             'U0010         "NO2-3"項目 九州運輸局コードに紐づいている事業所名
                             If strTargetNendo.Trim() <> "" And str附表.Trim() <> "" Then
                                 ' The office name is looked up by the year text, 区分 2 and the
@@ -429,11 +429,11 @@ Partial Public Class FPDCLASSjH30
                                     If(s施設名Cd = 35, str様式08(0), _
                                     If(s施設名Cd = 36, str様式08(9), " ")))))))))))))))))).Trim().Replace("'", "''") & "'"
                                 'U0002(NO2-1)    事業所コード 1桁目
-                                strSQL = strSQL & ",'" & If(str附表.Trim() <> "", str附表.Substring(0, 2).Trim(), "").Replace("'", "''") & "'"
+                                strSQL = strSQL & ",'" & If(str附表.Trim() <> "", Mid(str附表, 1, 2).Trim(), "").Replace("'", "''") & "'"
                                 'U0003(NO2-2)    事業所コード 2桁目
-                                strSQL = strSQL & ",'" & If(str附表.Trim() <> "", str附表.Substring(2, 2).Trim(), "").Replace("'", "''") & "'"
+                                strSQL = strSQL & ",'" & If(str附表.Trim() <> "", Mid(str附表, 3, 2).Trim(), "").Replace("'", "''") & "'"
                                 'U0004(NO2-3)    事業所コード 3桁目
-                                strSQL = strSQL & ",'" & If(str附表.Trim() <> "", str附表.Substring(4, 2).Trim(), "").Replace("'", "''") & "'"
+                                strSQL = strSQL & ",'" & If(str附表.Trim() <> "", Mid(str附表, 5, 2).Trim(), "").Replace("'", "''") & "'"
                                 'U0010         "NO2-3"項目 九州運輸局コードに紐づいている事業所名
                                 If strTargetNendo.Trim() <> "" And str附表.Trim() <> "" Then
                                     ' On this path the code is trimmed before the name lookup.

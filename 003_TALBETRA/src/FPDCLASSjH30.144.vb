@@ -250,15 +250,14 @@ Partial Public Class FPDCLASSjH30
                                                         If(w_DIV = 18, wArrayWKH(10),
                                                         " ")))))))))))))))))).Trim()) & "'"
                             ' 事業所番号由来
-                            s値 = s値 & ",J0002 = '" & SqlLiteral(If(s事業所番号.Trim() <> "", s事業所番号.Substring(0, 2).Trim(), "")) & "'"
+                            s値 = s値 & ",J0002 = '" & SqlLiteral(If(s事業所番号.Trim() <> "", Mid(s事業所番号, 1, 2).Trim(), "")) & "'"
                             ' J0002, J0003 and J0004 are characters 1–2, 3–4 and 5–6 of the
                             ' untrimmed office number, each piece trimmed. For example "131234"
                             ' gives "13", "12" and "34". A non-blank number shorter than six
-                            ' characters throws ArgumentOutOfRangeException, which the Catch
-                            ' wraps, and that ends the whole run. Leading spaces shift the split
+                            ' characters gives shorter or empty pieces. Leading spaces shift the split
                             ' because only the pieces are trimmed. A Nothing cell throws at Trim.
-                            s値 = s値 & ",J0003 = '" & SqlLiteral(If(s事業所番号.Trim() <> "", s事業所番号.Substring(2, 2).Trim(), "")) & "'"
-                            s値 = s値 & ",J0004 = '" & SqlLiteral(If(s事業所番号.Trim() <> "", s事業所番号.Substring(4, 2).Trim(), "")) & "'"
+                            s値 = s値 & ",J0003 = '" & SqlLiteral(If(s事業所番号.Trim() <> "", Mid(s事業所番号, 3, 2).Trim(), "")) & "'"
+                            s値 = s値 & ",J0004 = '" & SqlLiteral(If(s事業所番号.Trim() <> "", Mid(s事業所番号, 5, 2).Trim(), "")) & "'"
 
                             'JIS年度と事業所番号由来より事業名を設定
                             If pJIGYO_DATE.Trim <> "" And
@@ -531,9 +530,9 @@ Partial Public Class FPDCLASSjH30
                                                         " ")))))))))))))))))).Trim()) & "'"
                                 ' This uses the same split as the update, taking characters 1–2,
                                 ' 3–4 and 5–6 for J0002, J0003 and J0004.
-                                s値 = s値 & ",'" & SqlLiteral(If(s事業所番号.Trim() <> "", s事業所番号.Substring(0, 2).Trim(), "")) & "'"
-                                s値 = s値 & ",'" & SqlLiteral(If(s事業所番号.Trim() <> "", s事業所番号.Substring(2, 2).Trim(), "")) & "'"
-                                s値 = s値 & ",'" & SqlLiteral(If(s事業所番号.Trim() <> "", s事業所番号.Substring(4, 2).Trim(), "")) & "'"
+                                s値 = s値 & ",'" & SqlLiteral(If(s事業所番号.Trim() <> "", Mid(s事業所番号, 1, 2).Trim(), "")) & "'"
+                                s値 = s値 & ",'" & SqlLiteral(If(s事業所番号.Trim() <> "", Mid(s事業所番号, 3, 2).Trim(), "")) & "'"
+                                s値 = s値 & ",'" & SqlLiteral(If(s事業所番号.Trim() <> "", Mid(s事業所番号, 5, 2).Trim(), "")) & "'"
                                 'JIS年度と事業所番号由来の値より事業名を設定
                                 If pJIGYO_DATE.Trim <> "" And
                                         s事業所番号.Trim() <> "" Then

@@ -156,11 +156,11 @@ Partial Public Class FPDCLASSjH30
                                 )))))))))))))))))).Trim) & "'"
                             ' J0002–J0004 split the untrimmed j1 into three two-character parts,
                             ' so "010203" gives "01", "02" and "03". A non-blank j1 shorter than
-                            ' six characters throws here, and leading spaces shift the parts. A
+                            ' six characters gives shorter or empty parts, and leading spaces shift the parts. A
                             ' blank j1 stores three empty strings.
-                            sql += ",J0002 = '" & EscapeSqlLiteral(If(j1.Trim <> "", j1.Substring(0, 2).Trim, "")) & "'"
-                            sql += ",J0003 = '" & EscapeSqlLiteral(If(j1.Trim <> "", j1.Substring(2, 2).Trim, "")) & "'"
-                            sql += ",J0004 = '" & EscapeSqlLiteral(If(j1.Trim <> "", j1.Substring(4, 2).Trim, "")) & "'"
+                            sql += ",J0002 = '" & EscapeSqlLiteral(If(j1.Trim <> "", Mid(j1, 1, 2).Trim, "")) & "'"
+                            sql += ",J0003 = '" & EscapeSqlLiteral(If(j1.Trim <> "", Mid(j1, 3, 2).Trim, "")) & "'"
+                            sql += ",J0004 = '" & EscapeSqlLiteral(If(j1.Trim <> "", Mid(j1, 5, 2).Trim, "")) & "'"
                             ' w_NENDO is always an eight-digit string, so only j1 decides whether
                             ' the name is looked up. This update passes j1.Trim to Refer, as
                             ' the insert does.
@@ -396,9 +396,9 @@ Partial Public Class FPDCLASSjH30
                                     If(w_DIV = 35, w08(0),
                                     If(w_DIV = 36, w08(9), " ")
                                     )))))))))))))))))).Trim) & "'"
-                                sql += ",'" & EscapeSqlLiteral(If(j1.Trim <> "", j1.Substring(0, 2).Trim, "")) & "'"
-                                sql += ",'" & EscapeSqlLiteral(If(j1.Trim <> "", j1.Substring(2, 2).Trim, "")) & "'"
-                                sql += ",'" & EscapeSqlLiteral(If(j1.Trim <> "", j1.Substring(4, 2).Trim, "")) & "'"
+                                sql += ",'" & EscapeSqlLiteral(If(j1.Trim <> "", Mid(j1, 1, 2).Trim, "")) & "'"
+                                sql += ",'" & EscapeSqlLiteral(If(j1.Trim <> "", Mid(j1, 3, 2).Trim, "")) & "'"
+                                sql += ",'" & EscapeSqlLiteral(If(j1.Trim <> "", Mid(j1, 5, 2).Trim, "")) & "'"
                                 If w_NENDO.Trim <> "" And j1.Trim <> "" Then
                                     sql += ", '" & EscapeSqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & w_Y & "' AND 区分=2 AND CD='" & EscapeSqlLiteral(j1.Trim) & "'")) & "'"
                                 Else

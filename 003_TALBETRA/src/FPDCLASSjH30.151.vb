@@ -129,9 +129,9 @@ Partial Public Class FPDCLASSjH30
                                                                                             If(WW_DIV = 17, ARR3(0), _
                                                                                                 If(WW_DIV = 18, ARR3(10), " ")))))))))))))))))).Trim) & "'"
 
-                            SQLSTRING += ",J0002 = '" & SqlLiteralText(If(W0001F.Trim <> "", W0001F.Substring(0, 2).Trim, "")) & "'"
-                            SQLSTRING += ",J0003 = '" & SqlLiteralText(If(W0001F.Trim <> "", W0001F.Substring(2, 2).Trim, "")) & "'"
-                            SQLSTRING += ",J0004 = '" & SqlLiteralText(If(W0001F.Trim <> "", W0001F.Substring(4, 2).Trim, "")) & "'"
+                            SQLSTRING += ",J0002 = '" & SqlLiteralText(If(W0001F.Trim <> "", Mid(W0001F, 1, 2).Trim, "")) & "'"
+                            SQLSTRING += ",J0003 = '" & SqlLiteralText(If(W0001F.Trim <> "", Mid(W0001F, 3, 2).Trim, "")) & "'"
+                            SQLSTRING += ",J0004 = '" & SqlLiteralText(If(W0001F.Trim <> "", Mid(W0001F, 5, 2).Trim, "")) & "'"
 
                             If WW_NENNO.Trim <> "" And W0001F.Trim <> "" Then
                                 SQLSTRING += ",J0010 = '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & WS_NENDO & "' AND 区分=2 AND CD='" & SqlLiteralText(W0001F.Trim) & "'")) & "'"
@@ -361,9 +361,9 @@ Partial Public Class FPDCLASSjH30
                                                                                             If(WW_DIV = 16, ARR2(60), _
                                                                                                 If(WW_DIV = 17, ARR3(0), _
                                                                                                     If(WW_DIV = 18, ARR3(10), " ")))))))))))))))))).Trim) & "'"
-                                SQLSTRING += ",'" & SqlLiteralText(If(W0001F.Trim <> "", W0001F.Substring(0, 2).Trim, "")) & "'"
-                                SQLSTRING += ",'" & SqlLiteralText(If(W0001F.Trim <> "", W0001F.Substring(2, 2).Trim, "")) & "'"
-                                SQLSTRING += ",'" & SqlLiteralText(If(W0001F.Trim <> "", W0001F.Substring(4, 2).Trim, "")) & "'"
+                                SQLSTRING += ",'" & SqlLiteralText(If(W0001F.Trim <> "", Mid(W0001F, 1, 2).Trim, "")) & "'"
+                                SQLSTRING += ",'" & SqlLiteralText(If(W0001F.Trim <> "", Mid(W0001F, 3, 2).Trim, "")) & "'"
+                                SQLSTRING += ",'" & SqlLiteralText(If(W0001F.Trim <> "", Mid(W0001F, 5, 2).Trim, "")) & "'"
                                 If WW_NENNO.Trim <> "" And W0001F.Trim <> "" Then
                                     SQLSTRING += ", '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & WS_NENDO & "' AND 区分=2 AND CD='" & SqlLiteralText(W0001F.Trim) & "'")) & "'"
                                 Else

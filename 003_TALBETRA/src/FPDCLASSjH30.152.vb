@@ -104,12 +104,12 @@ Partial Public Class FPDCLASSjH30
                             ' and J0019. The INSERT below repeats the same chains, so a layout
                             ' change has to be made in both statements.
                             wSQL = wSQL & ",J0001 = '" & Replace(If(DIV3 = 19, JIS(0), If(DIV3 = 20, JIS(9), If(DIV3 = 21, JIS(18), If(DIV3 = 22, JIS(27), If(DIV3 = 23, JIS(36), If(DIV3 = 24, JIS(45), If(DIV3 = 25, JIS(54), If(DIV3 = 26, YFD06(0), If(DIV3 = 27, YFD06(9), If(DIV3 = 28, YFD07(0), If(DIV3 = 29, YFD07(9), If(DIV3 = 30, YFD07(18), If(DIV3 = 31, YFD07(27), If(DIV3 = 32, YFD07(36), If(DIV3 = 33, YFD07(45), If(DIV3 = 34, YFD07(54), If(DIV3 = 35, YFD08(0), If(DIV3 = 36, YFD08(9), " ")))))))))))))))))).Trim, "'", "''") & "'"
-                            ' A non-blank code must be at least six characters long, or Substring
-                            ' throws. For example, "010203" splits into "01", "02" and "03" for
+                            ' A non-blank code shorter than six characters gives shorter or empty
+                            ' parts. For example, "010203" splits into "01", "02" and "03" for
                             ' J0002 to J0004.
-                            wSQL = wSQL & ",J0002 = '" & Replace(If(J0002.Trim <> "", J0002.Substring(0, 2).Trim, ""), "'", "''") & "'"
-                            wSQL = wSQL & ",J0003 = '" & Replace(If(J0002.Trim <> "", J0002.Substring(2, 2).Trim, ""), "'", "''") & "'"
-                            wSQL = wSQL & ",J0004 = '" & Replace(If(J0002.Trim <> "", J0002.Substring(4, 2).Trim, ""), "'", "''") & "'"
+                            wSQL = wSQL & ",J0002 = '" & Replace(If(J0002.Trim <> "", Mid(J0002, 1, 2).Trim, ""), "'", "''") & "'"
+                            wSQL = wSQL & ",J0003 = '" & Replace(If(J0002.Trim <> "", Mid(J0002, 3, 2).Trim, ""), "'", "''") & "'"
+                            wSQL = wSQL & ",J0004 = '" & Replace(If(J0002.Trim <> "", Mid(J0002, 5, 2).Trim, ""), "'", "''") & "'"
                             If fyyyy.Trim <> "" And J0002.Trim <> "" Then
                                 ' The name is looked up by year, 区分=2 and the full code.
                                 wSQL = wSQL & ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNENDOS2 & "' AND 区分=2 AND CD='" & Replace(J0002.Trim, "'", "''") & "'"), "'", "''") & "'"
@@ -176,9 +176,9 @@ Partial Public Class FPDCLASSjH30
                                 wSQL = wSQL & "," & DIV
                                 wSQL = wSQL & ",'" & Replace(wCHKEY, "'", "''") & "'"
                                 wSQL = wSQL & ", '" & Replace(If(DIV3 = 19, JIS(0), If(DIV3 = 20, JIS(9), If(DIV3 = 21, JIS(18), If(DIV3 = 22, JIS(27), If(DIV3 = 23, JIS(36), If(DIV3 = 24, JIS(45), If(DIV3 = 25, JIS(54), If(DIV3 = 26, YFD06(0), If(DIV3 = 27, YFD06(9), If(DIV3 = 28, YFD07(0), If(DIV3 = 29, YFD07(9), If(DIV3 = 30, YFD07(18), If(DIV3 = 31, YFD07(27), If(DIV3 = 32, YFD07(36), If(DIV3 = 33, YFD07(45), If(DIV3 = 34, YFD07(54), If(DIV3 = 35, YFD08(0), If(DIV3 = 36, YFD08(9), " ")))))))))))))))))).Trim, "'", "''") & "'"
-                                wSQL = wSQL & ",'" & Replace(If(J0002.Trim <> "", J0002.Substring(0, 2).Trim, ""), "'", "''") & "'"
-                                wSQL = wSQL & ",'" & Replace(If(J0002.Trim <> "", J0002.Substring(2, 2).Trim, ""), "'", "''") & "'"
-                                wSQL = wSQL & ",'" & Replace(If(J0002.Trim <> "", J0002.Substring(4, 2).Trim, ""), "'", "''") & "'"
+                                wSQL = wSQL & ",'" & Replace(If(J0002.Trim <> "", Mid(J0002, 1, 2).Trim, ""), "'", "''") & "'"
+                                wSQL = wSQL & ",'" & Replace(If(J0002.Trim <> "", Mid(J0002, 3, 2).Trim, ""), "'", "''") & "'"
+                                wSQL = wSQL & ",'" & Replace(If(J0002.Trim <> "", Mid(J0002, 5, 2).Trim, ""), "'", "''") & "'"
                                 If fyyyy.Trim <> "" And J0002.Trim <> "" Then
                                     wSQL = wSQL & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNENDOS2 & "' AND 区分=2 AND CD='" & Replace(J0002.Trim, "'", "''") & "'"), "'", "''") & "'"
                                 Else

@@ -228,16 +228,16 @@ Partial Public Class FPDCLASSjH30
                                      " ")))))))))))))))))).Trim, "'", "''") & "'"
                             ' The code is split into three two-character parts, for example
                             ' "010203" gives "01", "02" and "03". The positions count on the
-                            ' untrimmed code. A non-blank code shorter than six characters makes
-                            ' Substring throw and ends the whole run through the Catch.
+                            ' untrimmed code. A non-blank code shorter than six characters gives
+                            ' shorter or empty parts.
                             S = S & ",J0002 = '" & Replace(If(WK事業名.Trim <> "",
-                                                  WK事業名.Substring(0, 2).Trim,
+                                                  Mid(WK事業名, 1, 2).Trim,
                                                   ""), "'", "''") & "'"
                             S = S & ",J0003 = '" & Replace(If(WK事業名.Trim <> "",
-                                                  WK事業名.Substring(2, 2).Trim,
+                                                  Mid(WK事業名, 3, 2).Trim,
                                                   ""), "'", "''") & "'"
                             S = S & ",J0004 = '" & Replace(If(WK事業名.Trim <> "",
-                                                  WK事業名.Substring(4, 2).Trim,
+                                                  Mid(WK事業名, 5, 2).Trim,
                                                   ""), "'", "''") & "'"
                             ' An empty code writes an empty name instead of looking one up. The
                             ' lookup takes the middle name from 附表事業名 for this year with 区分=2.
@@ -479,13 +479,13 @@ Partial Public Class FPDCLASSjH30
                              If(DIV1 = 36, WK1保険者マスタ08(9),
                              " ")))))))))))))))))).Trim, "'", "''") & "'"
                                 S = S & ",'" & Replace(If(WK事業名.Trim <> "",
-                                                  WK事業名.Substring(0, 2).Trim,
+                                                  Mid(WK事業名, 1, 2).Trim,
                                                   ""), "'", "''") & "'"
                                 S = S & ",'" & Replace(If(WK事業名.Trim <> "",
-                                                  WK事業名.Substring(2, 2).Trim,
+                                                  Mid(WK事業名, 3, 2).Trim,
                                                   ""), "'", "''") & "'"
                                 S = S & ",'" & Replace(If(WK事業名.Trim <> "",
-                                                  WK事業名.Substring(4, 2).Trim,
+                                                  Mid(WK事業名, 5, 2).Trim,
                                                   ""), "'", "''") & "'"
                                 If WK1年度.Trim <> "" And WK事業名.Trim <> "" Then
                                     S = S & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & WK1年度No & "' AND 区分=2 AND CD='" & Replace(WK事業名.Trim, "'", "''") & "'"), "'", "''") & "'"

@@ -74,10 +74,10 @@ Partial Public Class FPDCLASSjH30
                             WW_SQL = WW_SQL & ",J0001 = '" & wA001_1.Trim.Replace("'", "''") & "'"
                             ' J0002 to J0004 are two-character slices of the untrimmed code at
                             ' positions 0, 2 and 4. A non-blank code shorter than six characters
-                            ' makes Substring throw, which ends the whole run through the catch.
-                            WW_SQL = WW_SQL & ",J0002 = '" & If(wA001_1.Trim <> "", wA001_1.Substring(0, 2).Trim.Replace("'", "''"), "") & "'"
-                            WW_SQL = WW_SQL & ",J0003 = '" & If(wA001_1.Trim <> "", wA001_1.Substring(2, 2).Trim.Replace("'", "''"), "") & "'"
-                            WW_SQL = WW_SQL & ",J0004 = '" & If(wA001_1.Trim <> "", wA001_1.Substring(4, 2).Trim.Replace("'", "''"), "") & "'"
+                            ' gives shorter or empty slices.
+                            WW_SQL = WW_SQL & ",J0002 = '" & If(wA001_1.Trim <> "", Mid(wA001_1, 1, 2).Trim.Replace("'", "''"), "") & "'"
+                            WW_SQL = WW_SQL & ",J0003 = '" & If(wA001_1.Trim <> "", Mid(wA001_1, 3, 2).Trim.Replace("'", "''"), "") & "'"
+                            WW_SQL = WW_SQL & ",J0004 = '" & If(wA001_1.Trim <> "", Mid(wA001_1, 5, 2).Trim.Replace("'", "''"), "") & "'"
                             ' WS定計算 is always eight characters here, so only a blank code skips
                             ' the name lookup and leaves J0010 empty.
                             If WS定計算.Trim <> "" And wA001_1.Trim <> "" Then
@@ -145,9 +145,9 @@ Partial Public Class FPDCLASSjH30
                                 WW_SQL = WW_SQL & ",'" & wCHKKEY.Replace("'", "''") & "'"
 
                                 WW_SQL = WW_SQL & ", '" & wA001_1.Trim.Replace("'", "''") & "'"
-                                WW_SQL = WW_SQL & ",'" & If(wA001_1.Trim <> "", wA001_1.Substring(0, 2).Trim.Replace("'", "''"), "") & "'"
-                                WW_SQL = WW_SQL & ",'" & If(wA001_1.Trim <> "", wA001_1.Substring(2, 2).Trim.Replace("'", "''"), "") & "'"
-                                WW_SQL = WW_SQL & ",'" & If(wA001_1.Trim <> "", wA001_1.Substring(4, 2).Trim.Replace("'", "''"), "") & "'"
+                                WW_SQL = WW_SQL & ",'" & If(wA001_1.Trim <> "", Mid(wA001_1, 1, 2).Trim.Replace("'", "''"), "") & "'"
+                                WW_SQL = WW_SQL & ",'" & If(wA001_1.Trim <> "", Mid(wA001_1, 3, 2).Trim.Replace("'", "''"), "") & "'"
+                                WW_SQL = WW_SQL & ",'" & If(wA001_1.Trim <> "", Mid(wA001_1, 5, 2).Trim.Replace("'", "''"), "") & "'"
                                 If WS定計算.Trim <> "" And wA001_1.Trim <> "" Then
                                     WW_SQL = WW_SQL & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & wA001_1.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                                 Else

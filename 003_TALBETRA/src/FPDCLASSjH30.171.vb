@@ -160,11 +160,11 @@ Partial Public Class FPDCLASSjH30
                             strSQL += ",KBN = '" & Replace(g区分, "'", "''") & "'"
                             strSQL += ",CHKKEY = '" & WCHKKEY.Replace("'", "''") & "'"
                             strSQL += ",J0001 = '" & If(WDIV = 1, iF08(0), If(WDIV = 2, iF08(10), If(WDIV = 3, iF08(20), If(WDIV = 4, iF08(30), If(WDIV = 5, iF08(40), If(WDIV = 6, iF08(50), If(WDIV = 7, iF08(60), If(WDIV = 8, o1(0), If(WDIV = 9, o1(10), If(WDIV = 10, o2(0), If(WDIV = 11, o2(10), If(WDIV = 12, o2(20), If(WDIV = 13, o2(30), If(WDIV = 14, o2(40), If(WDIV = 15, o2(50), If(WDIV = 16, o2(60), If(WDIV = 17, o3(0), If(WDIV = 18, o3(10), " ")))))))))))))))))).Trim.Replace("'", "''") & "'"
-                            ' A nonblank code must be at least six characters long. A shorter one
-                            ' makes Substring throw, which ends the whole run through the Catch.
-                            strSQL += ",J0002 = '" & If(J0002.Trim <> "", J0002.Substring(0, 2).Trim().Replace("'", "''"), "") & "'"
-                            strSQL += ",J0003 = '" & If(J0002.Trim <> "", J0002.Substring(2, 2).Trim().Replace("'", "''"), "") & "'"
-                            strSQL += ",J0004 = '" & If(J0002.Trim <> "", J0002.Substring(4, 2).Trim().Replace("'", "''"), "") & "'"
+                            ' A nonblank code shorter than six characters gives shorter or empty
+                            ' parts.
+                            strSQL += ",J0002 = '" & If(J0002.Trim <> "", Mid(J0002, 1, 2).Trim().Replace("'", "''"), "") & "'"
+                            strSQL += ",J0003 = '" & If(J0002.Trim <> "", Mid(J0002, 3, 2).Trim().Replace("'", "''"), "") & "'"
+                            strSQL += ",J0004 = '" & If(J0002.Trim <> "", Mid(J0002, 5, 2).Trim().Replace("'", "''"), "") & "'"
                             ' WNENDO is always eight characters here, so only a blank code
                             ' suppresses the name lookup.
                             If WNENDO.Trim <> "" And J0002.Trim <> "" Then
@@ -243,9 +243,9 @@ Partial Public Class FPDCLASSjH30
 
                                 strSQL += ", '" & If(WDIV = 1, iF08(0), If(WDIV = 2, iF08(10), If(WDIV = 3, iF08(20), If(WDIV = 4, iF08(30), If(WDIV = 5, iF08(40), If(WDIV = 6, iF08(50), If(WDIV = 7, iF08(60), If(WDIV = 8, o1(0), If(WDIV = 9, o1(10), If(WDIV = 10, o2(0), If(WDIV = 11, o2(10), If(WDIV = 12, o2(20), If(WDIV = 13, o2(30), If(WDIV = 14, o2(40), If(WDIV = 15, o2(50), If(WDIV = 16, o2(60), If(WDIV = 17, o3(0), If(WDIV = 18, o3(10), " ")))))))))))))))))).Trim.Replace("'", "''") & "'"
 
-                                strSQL += ",'" & If(J0002.Trim <> "", J0002.Substring(0, 2).Trim().Replace("'", "''"), "") & "'"
-                                strSQL += ",'" & If(J0002.Trim <> "", J0002.Substring(2, 2).Trim().Replace("'", "''"), "") & "'"
-                                strSQL += ",'" & If(J0002.Trim <> "", J0002.Substring(4, 2).Trim().Replace("'", "''"), "") & "'"
+                                strSQL += ",'" & If(J0002.Trim <> "", Mid(J0002, 1, 2).Trim().Replace("'", "''"), "") & "'"
+                                strSQL += ",'" & If(J0002.Trim <> "", Mid(J0002, 3, 2).Trim().Replace("'", "''"), "") & "'"
+                                strSQL += ",'" & If(J0002.Trim <> "", Mid(J0002, 5, 2).Trim().Replace("'", "''"), "") & "'"
                                 If WNENDO.Trim <> "" And J0002.Trim <> "" Then
                                     strSQL += ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & WNENDO1 & "' AND 区分=2 AND CD='" & J0002.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                                 Else

@@ -173,11 +173,11 @@ Partial Public Class FPDCLASSjH30
                                                                 If(vDIV = 18, wNinsyoushaCd(10), " "))))))))))))))))))).Trim.Replace("'", "''") & "'"
                             ' J0002–J0004 are two-character slices of the untrimmed code: "010203"
                             ' gives "01", "02" and "03". Leading spaces shift the slices. A
-                            ' non-blank code shorter than six characters makes Substring throw,
-                            ' which aborts the whole run. A blank code writes three empty strings.
-                            SQLcmd = SQLcmd & ",J0002 = '" & If(wNinsyoushaNa.Trim <> "", wNinsyoushaNa.Substring(0, 2).Trim.Replace("'", "''"), "") & "'"
-                            SQLcmd = SQLcmd & ",J0003 = '" & If(wNinsyoushaNa.Trim <> "", wNinsyoushaNa.Substring(2, 2).Trim.Replace("'", "''"), "") & "'"
-                            SQLcmd = SQLcmd & ",J0004 = '" & If(wNinsyoushaNa.Trim <> "", wNinsyoushaNa.Substring(4, 2).Trim.Replace("'", "''"), "") & "'"
+                            ' non-blank code shorter than six characters gives shorter or empty
+                            ' slices. A blank code writes three empty strings.
+                            SQLcmd = SQLcmd & ",J0002 = '" & If(wNinsyoushaNa.Trim <> "", Mid(wNinsyoushaNa, 1, 2).Trim.Replace("'", "''"), "") & "'"
+                            SQLcmd = SQLcmd & ",J0003 = '" & If(wNinsyoushaNa.Trim <> "", Mid(wNinsyoushaNa, 3, 2).Trim.Replace("'", "''"), "") & "'"
+                            SQLcmd = SQLcmd & ",J0004 = '" & If(wNinsyoushaNa.Trim <> "", Mid(wNinsyoushaNa, 5, 2).Trim.Replace("'", "''"), "") & "'"
                             ' An empty code leaves J0010 empty without a lookup.
                             If wDate.Trim <> "" And wNinsyoushaNa.Trim <> "" Then
                                 ' The name is the 中名称 of 附表事業名 for this NENDO, 区分=2 and the
@@ -427,11 +427,10 @@ Partial Public Class FPDCLASSjH30
                                                                 If(vDIV = 16, wTeikyoShisetuCd(60), _
                                                                 If(vDIV = 17, wNinsyoushaCd(0), _
                                                                 If(vDIV = 18, wNinsyoushaCd(10), " "))))))))))))))))))).Trim.Replace("'", "''") & "'"
-                                ' Same slicing rule as in the UPDATE: a non-blank code needs at
-                                ' least six characters.
-                                SQLcmd = SQLcmd & ",'" & If(wNinsyoushaNa.Trim <> "", wNinsyoushaNa.Substring(0, 2).Trim.Replace("'", "''"), "") & "'"
-                                SQLcmd = SQLcmd & ",'" & If(wNinsyoushaNa.Trim <> "", wNinsyoushaNa.Substring(2, 2).Trim.Replace("'", "''"), "") & "'"
-                                SQLcmd = SQLcmd & ",'" & If(wNinsyoushaNa.Trim <> "", wNinsyoushaNa.Substring(4, 2).Trim.Replace("'", "''"), "") & "'"
+                                ' Same slicing rule as in the UPDATE.
+                                SQLcmd = SQLcmd & ",'" & If(wNinsyoushaNa.Trim <> "", Mid(wNinsyoushaNa, 1, 2).Trim.Replace("'", "''"), "") & "'"
+                                SQLcmd = SQLcmd & ",'" & If(wNinsyoushaNa.Trim <> "", Mid(wNinsyoushaNa, 3, 2).Trim.Replace("'", "''"), "") & "'"
+                                SQLcmd = SQLcmd & ",'" & If(wNinsyoushaNa.Trim <> "", Mid(wNinsyoushaNa, 5, 2).Trim.Replace("'", "''"), "") & "'"
                                 If wDate.Trim <> "" And wNinsyoushaNa.Trim <> "" Then
                                     ' Same 附表事業名 lookup as in the UPDATE, here with the trimmed
                                     ' code.

@@ -115,11 +115,11 @@ Partial Public Class FPDCLASSjH30
                             '項目定義（数値項目に""を設定するとエラー）
                             str &= ",J0001 = '" & If(w_DIV = 1, w_RecName_JISY07033F(0), If(w_DIV = 2, w_RecName_JISY07033F(10), If(w_DIV = 3, w_RecName_JISY07033F(20), If(w_DIV = 4, w_RecName_JISY07033F(30), If(w_DIV = 5, w_RecName_JISY07033F(40), If(w_DIV = 6, w_RecName_JISY07033F(50), If(w_DIV = 7, w_RecName_JISY07033F(60), If(w_DIV = 8, w_RecName2(0), If(w_DIV = 9, w_RecName2(10), If(w_DIV = 10, w_RecName3(0), If(w_DIV = 11, w_RecName3(10), If(w_DIV = 12, w_RecName3(20), If(w_DIV = 13, w_RecName3(30), If(w_DIV = 14, w_RecName3(40), If(w_DIV = 15, w_RecName3(50), If(w_DIV = 16, w_RecName3(60), If(w_DIV = 17, w_RecName4(0), If(w_DIV = 18, w_RecName4(10), " ")))))))))))))))))).Trim.Replace("'", "''") & "'"
                             ' J0002 to J0004 cut the untrimmed code into characters 0-1, 2-3 and
-                            ' 4-5. A non-blank code must be at least six characters long, or
-                            ' Substring throws and the catch below rethrows.
-                            str &= ",J0002 = '" & If(w_RecName_JISY08F.Trim <> "", w_RecName_JISY08F.Substring(0, 2).Trim.Replace("'", "''"), "") & "'"
-                            str &= ",J0003 = '" & If(w_RecName_JISY08F.Trim <> "", w_RecName_JISY08F.Substring(2, 2).Trim.Replace("'", "''"), "") & "'"
-                            str &= ",J0004 = '" & If(w_RecName_JISY08F.Trim <> "", w_RecName_JISY08F.Substring(4, 2).Trim.Replace("'", "''"), "") & "'"
+                            ' 4-5. A non-blank code shorter than six characters gives shorter or
+                            ' empty parts.
+                            str &= ",J0002 = '" & If(w_RecName_JISY08F.Trim <> "", Mid(w_RecName_JISY08F, 1, 2).Trim.Replace("'", "''"), "") & "'"
+                            str &= ",J0003 = '" & If(w_RecName_JISY08F.Trim <> "", Mid(w_RecName_JISY08F, 3, 2).Trim.Replace("'", "''"), "") & "'"
+                            str &= ",J0004 = '" & If(w_RecName_JISY08F.Trim <> "", Mid(w_RecName_JISY08F, 5, 2).Trim.Replace("'", "''"), "") & "'"
                             ' w_Date is built from a formatted number plus "0101" and is never
                             ' empty, so only the code decides this branch.
                             If w_Date.Trim <> "" And w_RecName_JISY08F.Trim <> "" Then
@@ -202,9 +202,9 @@ Partial Public Class FPDCLASSjH30
                                 str &= ("," & SEQ)
                                 str &= ",'" & w_ChkKey.Replace("'", "''") & "'"
                                 str &= ", '" & If(w_DIV = 1, w_RecName_JISY07033F(0), If(w_DIV = 2, w_RecName_JISY07033F(10), If(w_DIV = 3, w_RecName_JISY07033F(20), If(w_DIV = 4, w_RecName_JISY07033F(30), If(w_DIV = 5, w_RecName_JISY07033F(40), If(w_DIV = 6, w_RecName_JISY07033F(50), If(w_DIV = 7, w_RecName_JISY07033F(60), If(w_DIV = 8, w_RecName2(0), If(w_DIV = 9, w_RecName2(10), If(w_DIV = 10, w_RecName3(0), If(w_DIV = 11, w_RecName3(10), If(w_DIV = 12, w_RecName3(20), If(w_DIV = 13, w_RecName3(30), If(w_DIV = 14, w_RecName3(40), If(w_DIV = 15, w_RecName3(50), If(w_DIV = 16, w_RecName3(60), If(w_DIV = 17, w_RecName4(0), If(w_DIV = 18, w_RecName4(10), " ")))))))))))))))))).Trim.Replace("'", "''") & "'"
-                                str &= ",'" & If(w_RecName_JISY08F.Trim <> "", w_RecName_JISY08F.Substring(0, 2).Trim.Replace("'", "''"), "") & "'"
-                                str &= ",'" & If(w_RecName_JISY08F.Trim <> "", w_RecName_JISY08F.Substring(2, 2).Trim.Replace("'", "''"), "") & "'"
-                                str &= ",'" & If(w_RecName_JISY08F.Trim <> "", w_RecName_JISY08F.Substring(4, 2).Trim.Replace("'", "''"), "") & "'"
+                                str &= ",'" & If(w_RecName_JISY08F.Trim <> "", Mid(w_RecName_JISY08F, 1, 2).Trim.Replace("'", "''"), "") & "'"
+                                str &= ",'" & If(w_RecName_JISY08F.Trim <> "", Mid(w_RecName_JISY08F, 3, 2).Trim.Replace("'", "''"), "") & "'"
+                                str &= ",'" & If(w_RecName_JISY08F.Trim <> "", Mid(w_RecName_JISY08F, 5, 2).Trim.Replace("'", "''"), "") & "'"
                                 If w_Date.Trim <> "" And w_RecName_JISY08F.Trim <> "" Then
                                     ' The code is trimmed here before the name lookup.
                                     str &= (", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & CStr(w_NengetuDate) & "' AND 区分=2 AND CD='" & w_RecName_JISY08F.Trim.Replace("'", "''") & "'"), "'", "''") & "'")

@@ -227,11 +227,10 @@ Partial Public Class FPDCLASSjH30
                             SQLCmd += ",J0001 = " + "'" + QuoteSqlText(If(W項番 = 19, WA(0), If(W項番 = 20, WA(9), If(W項番 = 21, WA(18), If(W項番 = 22, WA(27), If(W項番 = 23, WA(36), If(W項番 = 24, WA(45), If(W項番 = 25, WA(54), If(W項番 = 26, WB(0), If(W項番 = 27, WB(9), If(W項番 = 28, WC(0), If(W項番 = 29, WC(9), If(W項番 = 30, WC(18), If(W項番 = 31, WC(27), If(W項番 = 32, WC(36), If(W項番 = 33, WC(45), If(W項番 = 34, WC(54), If(W項番 = 35, WD(0), If(W項番 = 36, WD(9), " ")))))))))))))))))).Trim) + "'"
                             ' The code is cut into three 2-character parts, e.g. "123456" gives
                             ' "12", "34", "56". Cutting uses the untrimmed value, so a non-blank
-                            ' code shorter than 6 characters makes Substring throw. That aborts
-                            ' the whole run through the Catch.
-                            SQLCmd += ",J0002 = " + "'" + QuoteSqlText(If(W事業名.Trim <> "", W事業名.Substring(0, 2).Trim, "")) + "'"
-                            SQLCmd += ",J0003 = " + "'" + QuoteSqlText(If(W事業名.Trim <> "", W事業名.Substring(2, 2).Trim, "")) + "'"
-                            SQLCmd += ",J0004 = " + "'" + QuoteSqlText(If(W事業名.Trim <> "", W事業名.Substring(4, 2).Trim, "")) + "'"
+                            ' code shorter than 6 characters gives shorter or empty parts.
+                            SQLCmd += ",J0002 = " + "'" + QuoteSqlText(If(W事業名.Trim <> "", Mid(W事業名, 1, 2).Trim, "")) + "'"
+                            SQLCmd += ",J0003 = " + "'" + QuoteSqlText(If(W事業名.Trim <> "", Mid(W事業名, 3, 2).Trim, "")) + "'"
+                            SQLCmd += ",J0004 = " + "'" + QuoteSqlText(If(W事業名.Trim <> "", Mid(W事業名, 5, 2).Trim, "")) + "'"
                             ' W作成年月日 is always 8 characters, so only the service-code test can
                             ' send this to the empty branch.
                             If W作成年月日.Trim <> "" And W事業名.Trim <> "" Then
@@ -302,9 +301,9 @@ Partial Public Class FPDCLASSjH30
                                 SQLCmd += "," + W項番
                                 SQLCmd += ",'" + QuoteSqlText(wKEY) + "'"
                                 SQLCmd += ", '" + QuoteSqlText(If(W項番 = 19, WA(0), If(W項番 = 20, WA(9), If(W項番 = 21, WA(18), If(W項番 = 22, WA(27), If(W項番 = 23, WA(36), If(W項番 = 24, WA(45), If(W項番 = 25, WA(54), If(W項番 = 26, WB(0), If(W項番 = 27, WB(9), If(W項番 = 28, WC(0), If(W項番 = 29, WC(9), If(W項番 = 30, WC(18), If(W項番 = 31, WC(27), If(W項番 = 32, WC(36), If(W項番 = 33, WC(45), If(W項番 = 34, WC(54), If(W項番 = 35, WD(0), If(W項番 = 36, WD(9), " ")))))))))))))))))).Trim) + "'"
-                                SQLCmd += ",'" + QuoteSqlText(If(W事業名.Trim <> "", W事業名.Substring(0, 2).Trim, "")) + "'"
-                                SQLCmd += ",'" + QuoteSqlText(If(W事業名.Trim <> "", W事業名.Substring(2, 2).Trim, "")) + "'"
-                                SQLCmd += ",'" + QuoteSqlText(If(W事業名.Trim <> "", W事業名.Substring(4, 2).Trim, "")) + "'"
+                                SQLCmd += ",'" + QuoteSqlText(If(W事業名.Trim <> "", Mid(W事業名, 1, 2).Trim, "")) + "'"
+                                SQLCmd += ",'" + QuoteSqlText(If(W事業名.Trim <> "", Mid(W事業名, 3, 2).Trim, "")) + "'"
+                                SQLCmd += ",'" + QuoteSqlText(If(W事業名.Trim <> "", Mid(W事業名, 5, 2).Trim, "")) + "'"
                                 If W作成年月日.Trim <> "" And W事業名.Trim <> "" Then
                                     ' This value list repeats the SET expressions of the UPDATE.
                                     ' A change to one path must be made in the other.

@@ -130,9 +130,9 @@ Partial Public Class FPDCLASSjH30
                             SqlTxt &= ",DIV = " & i
                             SqlTxt &= ",CHKKEY = '" & EscSqlLiteral(CHKKEY) & "'"
                             SqlTxt &= ",J0001 = '" & EscSqlLiteral((If(wDIV = 1, gr(0), If(wDIV = 2, gr(10), If(wDIV = 3, gr(20), If(wDIV = 4, gr(30), If(wDIV = 5, gr(40), If(wDIV = 6, gr(50), If(wDIV = 7, gr(60), If(wDIV = 8, kojin3(0), If(wDIV = 9, kojin3(10), If(wDIV = 10, kojin4(0), If(wDIV = 11, kojin4(10), If(wDIV = 12, kojin4(20), If(wDIV = 13, kojin4(30), If(wDIV = 14, kojin4(40), If(wDIV = 15, kojin4(50), If(wDIV = 16, kojin4(60), If(wDIV = 17, kojin5(0), If(wDIV = 18, kojin5(10), " "))))))))))))))))))).Trim) & "'"
-                            SqlTxt &= ",J0002 = '" & EscSqlLiteral(If(wJ0002.Trim <> "", wJ0002.Substring(0, 2).Trim, "")) & "'"
-                            SqlTxt &= ",J0003 = '" & EscSqlLiteral(If(wJ0002.Trim <> "", wJ0002.Substring(2, 2).Trim, "")) & "'"
-                            SqlTxt &= ",J0004 = '" & EscSqlLiteral(If(wJ0002.Trim <> "", wJ0002.Substring(4, 2).Trim, "")) & "'"
+                            SqlTxt &= ",J0002 = '" & EscSqlLiteral(If(wJ0002.Trim <> "", Mid(wJ0002, 1, 2).Trim, "")) & "'"
+                            SqlTxt &= ",J0003 = '" & EscSqlLiteral(If(wJ0002.Trim <> "", Mid(wJ0002, 3, 2).Trim, "")) & "'"
+                            SqlTxt &= ",J0004 = '" & EscSqlLiteral(If(wJ0002.Trim <> "", Mid(wJ0002, 5, 2).Trim, "")) & "'"
                             If DPNENDO.Trim <> "" And wJ0002.Trim <> "" Then
                                 SqlTxt &= ",J0010 = '" & EscSqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & NENDO & "' AND 区分=2 AND CD='" & EscSqlLiteral(wJ0002.Trim) & "'")) & "'"
                             Else
@@ -189,9 +189,9 @@ Partial Public Class FPDCLASSjH30
                                 SqlTxt &= "," & i
                                 SqlTxt &= ",'" & EscSqlLiteral(CHKKEY) & "'"
                                 SqlTxt &= ", '" & EscSqlLiteral((If(wDIV = 1, gr(0), If(wDIV = 2, gr(10), If(wDIV = 3, gr(20), If(wDIV = 4, gr(30), If(wDIV = 5, gr(40), If(wDIV = 6, gr(50), If(wDIV = 7, gr(60), If(wDIV = 8, kojin3(0), If(wDIV = 9, kojin3(10), If(wDIV = 10, kojin4(0), If(wDIV = 11, kojin4(10), If(wDIV = 12, kojin4(20), If(wDIV = 13, kojin4(30), If(wDIV = 14, kojin4(40), If(wDIV = 15, kojin4(50), If(wDIV = 16, kojin4(60), If(wDIV = 17, kojin5(0), If(wDIV = 18, kojin5(10), " "))))))))))))))))))).Trim) & "'"
-                                SqlTxt &= ",'" & EscSqlLiteral(If(wJ0002.Trim <> "", wJ0002.Substring(0, 2).Trim, "")) & "'"
-                                SqlTxt &= ",'" & EscSqlLiteral(If(wJ0002.Trim <> "", wJ0002.Substring(2, 2).Trim, "")) & "'"
-                                SqlTxt &= ",'" & EscSqlLiteral(If(wJ0002.Trim <> "", wJ0002.Substring(4, 2).Trim, "")) & "'"
+                                SqlTxt &= ",'" & EscSqlLiteral(If(wJ0002.Trim <> "", Mid(wJ0002, 1, 2).Trim, "")) & "'"
+                                SqlTxt &= ",'" & EscSqlLiteral(If(wJ0002.Trim <> "", Mid(wJ0002, 3, 2).Trim, "")) & "'"
+                                SqlTxt &= ",'" & EscSqlLiteral(If(wJ0002.Trim <> "", Mid(wJ0002, 5, 2).Trim, "")) & "'"
                                 If DPNENDO.Trim <> "" And wJ0002.Trim <> "" Then
                                     SqlTxt &= ", '" & EscSqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & NENDO & "' AND 区分=2 AND CD='" & EscSqlLiteral(wJ0002.Trim) & "'")) & "'"
                                 Else

@@ -184,11 +184,10 @@ Partial Public Class FPDCLASSjH30
 
                                 ' J0002 to J0004 are the code split into two-character pieces;
                                 ' "123456" gives "12", "34" and "56". A non-blank code shorter
-                                ' than six characters makes Substring throw, and that ends the
-                                ' whole run through the Catch.
-                                strSQL = strSQL & ",J0002 = '" & If(str事業所.Trim <> "", str事業所.Substring(0, 2).Trim().Replace("'", "''"), "") & "'"
-                                strSQL = strSQL & ",J0003 = '" & If(str事業所.Trim <> "", str事業所.Substring(2, 2).Trim().Replace("'", "''"), "") & "'"
-                                strSQL = strSQL & ",J0004 = '" & If(str事業所.Trim <> "", str事業所.Substring(4, 2).Trim().Replace("'", "''"), "") & "'"
+                                ' than six characters gives shorter or empty pieces.
+                                strSQL = strSQL & ",J0002 = '" & If(str事業所.Trim <> "", Mid(str事業所, 1, 2).Trim().Replace("'", "''"), "") & "'"
+                                strSQL = strSQL & ",J0003 = '" & If(str事業所.Trim <> "", Mid(str事業所, 3, 2).Trim().Replace("'", "''"), "") & "'"
+                                strSQL = strSQL & ",J0004 = '" & If(str事業所.Trim <> "", Mid(str事業所, 5, 2).Trim().Replace("'", "''"), "") & "'"
 
 
                                 ' str年度 is always an eight-digit string here, so only the code
@@ -265,9 +264,9 @@ Partial Public Class FPDCLASSjH30
                                     strSQL = strSQL & ",'" & Replace(strNENDO, "'", "''") & "'"
 
                                     strSQL = strSQL & ", '" & str事業所.Trim.Replace("'", "''") & "'"
-                                    strSQL = strSQL & ",'" & If(str事業所.Trim <> "", str事業所.Substring(0, 2).Trim().Replace("'", "''"), "") & "'"
-                                    strSQL = strSQL & ",'" & If(str事業所.Trim <> "", str事業所.Substring(2, 2).Trim().Replace("'", "''"), "") & "'"
-                                    strSQL = strSQL & ",'" & If(str事業所.Trim <> "", str事業所.Substring(4, 2).Trim().Replace("'", "''"), "") & "'"
+                                    strSQL = strSQL & ",'" & If(str事業所.Trim <> "", Mid(str事業所, 1, 2).Trim().Replace("'", "''"), "") & "'"
+                                    strSQL = strSQL & ",'" & If(str事業所.Trim <> "", Mid(str事業所, 3, 2).Trim().Replace("'", "''"), "") & "'"
+                                    strSQL = strSQL & ",'" & If(str事業所.Trim <> "", Mid(str事業所, 5, 2).Trim().Replace("'", "''"), "") & "'"
 
                                     If str年度.Trim <> "" And str事業所.Trim <> "" Then
                                         ' Here the lookup code is trimmed before use, as in the

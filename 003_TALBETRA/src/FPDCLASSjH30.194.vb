@@ -57,12 +57,12 @@ Partial Public Class FPDCLASSjH30
                                 SQLSTR = SQLSTR & ",KBN = '" & g区分 & "'"          '個人情報(適用)  :CHAR(002)
                                 SQLSTR = SQLSTR & ",CHKKEY = '" & FCHKKEY & "'"
 
-                                SQLSTR = SQLSTR & ",J0001 = '" & If(K事業 = 1, FCSDATA09(0), If(K事業 = 2, FCSDATA09(10), If(K事業 = 3, FCSDATA09(20), If(K事業 = 4, FCSDATA09(30), If(K事業 = 5, FCSDATA09(40), If(K事業 = 6, FCSDATA09(50), If(K事業 = 7, FCSDATA09(60), If(K事業 = 8, FCSDATA09_02(0), If(K事業 = 9, FCSDATA09_02(10), If(K事業 = 10, FCSDATA09_03(0), If(K事業 = 11, FCSDATA09_03(10), If(K事業 = 12, FCSDATA09_03(20), If(K事業 = 13, FCSDATA09_03(30), If(K事業 = 14, FCSDATA09_03(40), If(K事業 = 15, FCSDATA09_03(50), If(K事業 = 16, FCSDATA09_03(60), If(K事業 = 17, FCSDATA09_04(0), If(K事業 = 18, FCSDATA09_04(10), " ")))))))))))))))))).Trim & "'"
-                                SQLSTR = SQLSTR & ",J0002 = '" & If(SJI.Trim <> "", SJI.Substring(0, 2).Trim, "") & "'"
-                                SQLSTR = SQLSTR & ",J0003 = '" & If(SJI.Trim <> "", SJI.Substring(2, 2).Trim, "") & "'"
-                                SQLSTR = SQLSTR & ",J0004 = '" & If(SJI.Trim <> "", SJI.Substring(4, 2).Trim, "") & "'"
+                                SQLSTR = SQLSTR & ",J0001 = '" & If(K事業 = 1, FCSDATA09(0), If(K事業 = 2, FCSDATA09(10), If(K事業 = 3, FCSDATA09(20), If(K事業 = 4, FCSDATA09(30), If(K事業 = 5, FCSDATA09(40), If(K事業 = 6, FCSDATA09(50), If(K事業 = 7, FCSDATA09(60), If(K事業 = 8, FCSDATA09_02(0), If(K事業 = 9, FCSDATA09_02(10), If(K事業 = 10, FCSDATA09_03(0), If(K事業 = 11, FCSDATA09_03(10), If(K事業 = 12, FCSDATA09_03(20), If(K事業 = 13, FCSDATA09_03(30), If(K事業 = 14, FCSDATA09_03(40), If(K事業 = 15, FCSDATA09_03(50), If(K事業 = 16, FCSDATA09_03(60), If(K事業 = 17, FCSDATA09_04(0), If(K事業 = 18, FCSDATA09_04(10), " ")))))))))))))))))).Trim.Replace("'", "''") & "'"
+                                SQLSTR = SQLSTR & ",J0002 = '" & If(SJI.Trim <> "", Mid(SJI, 1, 2).Trim.Replace("'", "''"), "") & "'"
+                                SQLSTR = SQLSTR & ",J0003 = '" & If(SJI.Trim <> "", Mid(SJI, 3, 2).Trim.Replace("'", "''"), "") & "'"
+                                SQLSTR = SQLSTR & ",J0004 = '" & If(SJI.Trim <> "", Mid(SJI, 5, 2).Trim.Replace("'", "''"), "") & "'"
                                 If G.Trim <> "" And SJI.Trim <> "" Then
-                                    SQLSTR = SQLSTR & ",J0010 = '" & Refer("附表事業名", "中名称", "NENDO='" & NenDo2 & "' AND 区分=2 AND CD='" & SJI.Trim & "'") & "'"
+                                    SQLSTR = SQLSTR & ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & NenDo2 & "' AND 区分=2 AND CD='" & SJI.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                                 Else
                                     SQLSTR = SQLSTR & ",J0010 = ''"
                                 End If
@@ -123,12 +123,12 @@ Partial Public Class FPDCLASSjH30
                                     SQLSTR = SQLSTR & ", '" & g区分 & "'"     '個人情報(適用)  :CHAR(002)
                                     SQLSTR = SQLSTR & ",'" & FCHKKEY & "'"
 
-                                    SQLSTR = SQLSTR & ", '" & If(K事業 = 1, FCSDATA09(0), If(K事業 = 2, FCSDATA09(10), If(K事業 = 3, FCSDATA09(20), If(K事業 = 4, FCSDATA09(30), If(K事業 = 5, FCSDATA09(40), If(K事業 = 6, FCSDATA09(50), If(K事業 = 7, FCSDATA09(60), If(K事業 = 8, FCSDATA09_02(0), If(K事業 = 9, FCSDATA09_02(10), If(K事業 = 10, FCSDATA09_03(0), If(K事業 = 11, FCSDATA09_03(10), If(K事業 = 12, FCSDATA09_03(20), If(K事業 = 13, FCSDATA09_03(30), If(K事業 = 14, FCSDATA09_03(40), If(K事業 = 15, FCSDATA09_03(50), If(K事業 = 16, FCSDATA09_03(60), If(K事業 = 17, FCSDATA09_04(0), If(K事業 = 18, FCSDATA09_04(10), " ")))))))))))))))))).Trim & "'"
-                                    SQLSTR = SQLSTR & ",'" & If(SJI.Trim <> "", SJI.Substring(0, 2).Trim, "") & "'"
-                                    SQLSTR = SQLSTR & ",'" & If(SJI.Trim <> "", SJI.Substring(2, 2).Trim, "") & "'"
-                                    SQLSTR = SQLSTR & ",'" & If(SJI.Trim <> "", SJI.Substring(4, 2).Trim, "") & "'"
+                                    SQLSTR = SQLSTR & ", '" & If(K事業 = 1, FCSDATA09(0), If(K事業 = 2, FCSDATA09(10), If(K事業 = 3, FCSDATA09(20), If(K事業 = 4, FCSDATA09(30), If(K事業 = 5, FCSDATA09(40), If(K事業 = 6, FCSDATA09(50), If(K事業 = 7, FCSDATA09(60), If(K事業 = 8, FCSDATA09_02(0), If(K事業 = 9, FCSDATA09_02(10), If(K事業 = 10, FCSDATA09_03(0), If(K事業 = 11, FCSDATA09_03(10), If(K事業 = 12, FCSDATA09_03(20), If(K事業 = 13, FCSDATA09_03(30), If(K事業 = 14, FCSDATA09_03(40), If(K事業 = 15, FCSDATA09_03(50), If(K事業 = 16, FCSDATA09_03(60), If(K事業 = 17, FCSDATA09_04(0), If(K事業 = 18, FCSDATA09_04(10), " ")))))))))))))))))).Trim.Replace("'", "''") & "'"
+                                    SQLSTR = SQLSTR & ",'" & If(SJI.Trim <> "", Mid(SJI, 1, 2).Trim.Replace("'", "''"), "") & "'"
+                                    SQLSTR = SQLSTR & ",'" & If(SJI.Trim <> "", Mid(SJI, 3, 2).Trim.Replace("'", "''"), "") & "'"
+                                    SQLSTR = SQLSTR & ",'" & If(SJI.Trim <> "", Mid(SJI, 5, 2).Trim.Replace("'", "''"), "") & "'"
                                     If G.Trim <> "" And SJI.Trim <> "" Then
-                                        SQLSTR = SQLSTR & ", '" & Refer("附表事業名", "中名称", "NENDO='" & NenDo2 & "' AND 区分=2 AND CD='" & SJI.Trim & "'") & "'"
+                                        SQLSTR = SQLSTR & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & NenDo2 & "' AND 区分=2 AND CD='" & SJI.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                                     Else
                                         SQLSTR = SQLSTR & ",''"
                                     End If

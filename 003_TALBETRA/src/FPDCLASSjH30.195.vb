@@ -254,12 +254,12 @@ Partial Public Class FPDCLASSjH30
                             ' ww must not be Nothing, or Trim throws and the run stops.
                             SQL = SQL & ",J0001 = '" & Replace(ww.Trim, "'", "''") & "'"
                             ' The three two-character levels are cut from the untrimmed code, so a
-                            ' non-blank ww must be at least six characters long or Substring
-                            ' throws. "010203" gives "01", "02" and "03". A blank code stores
+                            ' non-blank ww shorter than six characters gives shorter or empty
+                            ' levels. "010203" gives "01", "02" and "03". A blank code stores
                             ' empty levels.
-                            SQL = SQL & ",J0002 = '" & Replace(If(ww.Trim <> "", ww.Substring(0, 2).Trim, ""), "'", "''") & "'"  '第１階層
-                            SQL = SQL & ",J0003 = '" & Replace(If(ww.Trim <> "", ww.Substring(2, 2).Trim, ""), "'", "''") & "'"  '第２階層
-                            SQL = SQL & ",J0004 = '" & Replace(If(ww.Trim <> "", ww.Substring(4, 2).Trim, ""), "'", "''") & "'"  '第３階層
+                            SQL = SQL & ",J0002 = '" & Replace(If(ww.Trim <> "", Mid(ww, 1, 2).Trim, ""), "'", "''") & "'"  '第１階層
+                            SQL = SQL & ",J0003 = '" & Replace(If(ww.Trim <> "", Mid(ww, 3, 2).Trim, ""), "'", "''") & "'"  '第２階層
+                            SQL = SQL & ",J0004 = '" & Replace(If(ww.Trim <> "", Mid(ww, 5, 2).Trim, ""), "'", "''") & "'"  '第３階層
                             ''中分類名称
                             If dTmp.Trim <> "" And ww.Trim <> "" Then
 
@@ -501,9 +501,9 @@ Partial Public Class FPDCLASSjH30
                                 SQL = SQL & ", '" & Replace(g区分, "'", "''") & "'"
                                 SQL = SQL & ",'" & Replace(dCHKKEY, "'", "''") & "'"
                                 SQL = SQL & ", '" & Replace(ww.Trim, "'", "''") & "'"
-                                SQL = SQL & ",'" & Replace(If(ww.Trim <> "", ww.Substring(0, 2).Trim, ""), "'", "''") & "'"  '第１階層
-                                SQL = SQL & ",'" & Replace(If(ww.Trim <> "", ww.Substring(2, 2).Trim, ""), "'", "''") & "'"  '第２階層
-                                SQL = SQL & ",'" & Replace(If(ww.Trim <> "", ww.Substring(4, 2).Trim, ""), "'", "''") & "'"  '第３階層
+                                SQL = SQL & ",'" & Replace(If(ww.Trim <> "", Mid(ww, 1, 2).Trim, ""), "'", "''") & "'"  '第１階層
+                                SQL = SQL & ",'" & Replace(If(ww.Trim <> "", Mid(ww, 3, 2).Trim, ""), "'", "''") & "'"  '第２階層
+                                SQL = SQL & ",'" & Replace(If(ww.Trim <> "", Mid(ww, 5, 2).Trim, ""), "'", "''") & "'"  '第３階層
                                 ' This is the same condition as in the update. Here the lookup
                                 ' passes the trimmed code.
                                 If dTmp.Trim <> "" And ww.Trim <> "" Then

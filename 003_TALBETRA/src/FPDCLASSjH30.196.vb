@@ -63,9 +63,9 @@ Partial Public Class FPDCLASSjH30
                             SQL = SQL & ",DIV = " & t
                             SQL = SQL & ",CHKKEY = '" & QuoteSqlText2(jJ0001) & "'"
                             SQL = SQL & ",J0001 = '" & QuoteSqlText2(If(CDbl(j印刷順) = 1, wk(0), If(CDbl(j印刷順) = 2, wk(10), If(CDbl(j印刷順) = 3, wk(20), If(CDbl(j印刷順) = 4, wk(30), If(CDbl(j印刷順) = 5, wk(40), If(CDbl(j印刷順) = 6, wk(50), If(CDbl(j印刷順) = 7, wk(60), If(CDbl(j印刷順) = 8, j医科(0), If(CDbl(j印刷順) = 9, j医科(10), If(CDbl(j印刷順) = 10, j入院(0), If(CDbl(j印刷順) = 11, j入院(10), If(CDbl(j印刷順) = 12, j入院(20), If(CDbl(j印刷順) = 13, j入院(30), If(CDbl(j印刷順) = 14, j入院(40), If(CDbl(j印刷順) = 15, j入院(50), If(CDbl(j印刷順) = 16, j入院(60), If(CDbl(j印刷順) = 17, j入院外(0), If(CDbl(j印刷順) = 18, j入院外(10), " ")))))))))))))))))).Trim) & "'"
-                            SQL = SQL & ",J0002 = '" & QuoteSqlText2(If(s事業区分.Trim <> "", s事業区分.Substring(0, 2).Trim, "")) & "'"
-                            SQL = SQL & ",J0003 = '" & QuoteSqlText2(If(s事業区分.Trim <> "", s事業区分.Substring(2, 2).Trim, "")) & "'"
-                            SQL = SQL & ",J0004 = '" & QuoteSqlText2(If(s事業区分.Trim <> "", s事業区分.Substring(4, 2).Trim, "")) & "'"
+                            SQL = SQL & ",J0002 = '" & QuoteSqlText2(If(s事業区分.Trim <> "", Mid(s事業区分, 1, 2).Trim, "")) & "'"
+                            SQL = SQL & ",J0003 = '" & QuoteSqlText2(If(s事業区分.Trim <> "", Mid(s事業区分, 3, 2).Trim, "")) & "'"
+                            SQL = SQL & ",J0004 = '" & QuoteSqlText2(If(s事業区分.Trim <> "", Mid(s事業区分, 5, 2).Trim, "")) & "'"
                             If j年度.Trim <> "" And s事業区分.Trim <> "" Then
                                 SQL = SQL & ",J0010 = '" & QuoteSqlText2(Refer("附表事業名", "中名称", "NENDO='" & j年度日 & "' AND 区分=2 AND CD='" & QuoteSqlText2(s事業区分.Trim) & "'")) & "'"
                             Else
@@ -292,9 +292,9 @@ Partial Public Class FPDCLASSjH30
                                 SQL = SQL & "," & t
                                 SQL = SQL & ",'" & QuoteSqlText2(jJ0001) & "'"
                                 SQL = SQL & ", '" & QuoteSqlText2(If(CDbl(j印刷順) = 1, wk(0), If(CDbl(j印刷順) = 2, wk(10), If(CDbl(j印刷順) = 3, wk(20), If(CDbl(j印刷順) = 4, wk(30), If(CDbl(j印刷順) = 5, wk(40), If(CDbl(j印刷順) = 6, wk(50), If(CDbl(j印刷順) = 7, wk(60), If(CDbl(j印刷順) = 8, j医科(0), If(CDbl(j印刷順) = 9, j医科(10), If(CDbl(j印刷順) = 10, j入院(0), If(CDbl(j印刷順) = 11, j入院(10), If(CDbl(j印刷順) = 12, j入院(20), If(CDbl(j印刷順) = 13, j入院(30), If(CDbl(j印刷順) = 14, j入院(40), If(CDbl(j印刷順) = 15, j入院(50), If(CDbl(j印刷順) = 16, j入院(60), If(CDbl(j印刷順) = 17, j入院外(0), If(CDbl(j印刷順) = 18, j入院外(10), " ")))))))))))))))))).Trim) & "'"
-                                SQL = SQL & ",'" & QuoteSqlText2(If(s事業区分.Trim <> "", s事業区分.Substring(0, 2).Trim, "")) & "'"
-                                SQL = SQL & ",'" & QuoteSqlText2(If(s事業区分.Trim <> "", s事業区分.Substring(2, 2).Trim, "")) & "'"
-                                SQL = SQL & ",'" & QuoteSqlText2(If(s事業区分.Trim <> "", s事業区分.Substring(4, 2).Trim, "")) & "'"
+                                SQL = SQL & ",'" & QuoteSqlText2(If(s事業区分.Trim <> "", Mid(s事業区分, 1, 2).Trim, "")) & "'"
+                                SQL = SQL & ",'" & QuoteSqlText2(If(s事業区分.Trim <> "", Mid(s事業区分, 3, 2).Trim, "")) & "'"
+                                SQL = SQL & ",'" & QuoteSqlText2(If(s事業区分.Trim <> "", Mid(s事業区分, 5, 2).Trim, "")) & "'"
                                 If j年度.Trim <> "" And s事業区分.Trim <> "" Then
                                     SQL = SQL & ", '" & QuoteSqlText2(Refer("附表事業名", "中名称", "NENDO='" & j年度日 & "' AND 区分=2 AND CD='" & QuoteSqlText2(s事業区分.Trim) & "'")) & "'"
                                 Else

@@ -237,14 +237,13 @@ Partial Public Class FPDCLASSjH30
                                         If(wDIV2 = 17, CC(0),
                                         If(wDIV2 = 18, CC(10), " ")))))))))))))))))).Trim.Replace("'", "''") & "'"
 
-                            ' A nonblank code must be at least six characters long, because it is
-                            ' split into three two-character parts. For example, "123456" gives
-                            ' "12", "34" and "56". A shorter code makes Substring throw, which
-                            ' ends the whole run. A blank code writes empty parts. The code must
+                            ' A nonblank code is split into three two-character parts. For
+                            ' example, "123456" gives "12", "34" and "56". A shorter code gives
+                            ' shorter or empty parts. A blank code writes empty parts. The code must
                             ' not be Nothing, since Trim is called on it.
-                            wSQL = wSQL & ",J0002 = '" & If(ListDATA2.Trim <> "", ListDATA2.Substring(0, 2).Trim.Replace("'", "''"), "") & "'"
-                            wSQL = wSQL & ",J0003 = '" & If(ListDATA2.Trim <> "", ListDATA2.Substring(2, 2).Trim.Replace("'", "''"), "") & "'"
-                            wSQL = wSQL & ",J0004 = '" & If(ListDATA2.Trim <> "", ListDATA2.Substring(4, 2).Trim.Replace("'", "''"), "") & "'"
+                            wSQL = wSQL & ",J0002 = '" & If(ListDATA2.Trim <> "", Mid(ListDATA2, 1, 2).Trim.Replace("'", "''"), "") & "'"
+                            wSQL = wSQL & ",J0003 = '" & If(ListDATA2.Trim <> "", Mid(ListDATA2, 3, 2).Trim.Replace("'", "''"), "") & "'"
+                            wSQL = wSQL & ",J0004 = '" & If(ListDATA2.Trim <> "", Mid(ListDATA2, 5, 2).Trim.Replace("'", "''"), "") & "'"
 
                             If wNENDO.Trim <> "" And ListDATA2.Trim <> "" Then
                                 ' The business name is looked up only for a nonblank code, by the
@@ -499,9 +498,9 @@ Partial Public Class FPDCLASSjH30
                                         If(wDIV2 = 18, CC(10), " ")))))))))))))))))).Trim.Replace("'", "''") & "'"
                                 ' The same six-character split as in the update: "123456" gives
                                 ' "12", "34" and "56".
-                                wSQL = wSQL & ",'" & If(ListDATA2.Trim <> "", ListDATA2.Substring(0, 2).Trim.Replace("'", "''"), "") & "'"
-                                wSQL = wSQL & ",'" & If(ListDATA2.Trim <> "", ListDATA2.Substring(2, 2).Trim.Replace("'", "''"), "") & "'"
-                                wSQL = wSQL & ",'" & If(ListDATA2.Trim <> "", ListDATA2.Substring(4, 2).Trim.Replace("'", "''"), "") & "'"
+                                wSQL = wSQL & ",'" & If(ListDATA2.Trim <> "", Mid(ListDATA2, 1, 2).Trim.Replace("'", "''"), "") & "'"
+                                wSQL = wSQL & ",'" & If(ListDATA2.Trim <> "", Mid(ListDATA2, 3, 2).Trim.Replace("'", "''"), "") & "'"
+                                wSQL = wSQL & ",'" & If(ListDATA2.Trim <> "", Mid(ListDATA2, 5, 2).Trim.Replace("'", "''"), "") & "'"
 
                                 ' The name lookup follows the same rule as in the update, giving
                                 ' an empty name for a blank code.

@@ -131,9 +131,9 @@ Partial Public Class FPDCLASSjH30
                                                              If(CDbl(strDIV) = 35, ARRY_3(0),
                                                              If(CDbl(strDIV) = 36, ARRY_3(9),
                                                              " ")))))))))))))))))).Trim()) & "'"
-                            WORK2 = WORK2 & ",J0002 = '" & SqlStr(If(WORK_J0002.Trim() <> "", WORK_J0002.Substring(0, 2).Trim(), "")) & "'"
-                            WORK2 = WORK2 & ",J0003 = '" & SqlStr(If(WORK_J0002.Trim() <> "", WORK_J0002.Substring(2, 2).Trim(), "")) & "'"
-                            WORK2 = WORK2 & ",J0004 = '" & SqlStr(If(WORK_J0002.Trim() <> "", WORK_J0002.Substring(4, 2).Trim(), "")) & "'"
+                            WORK2 = WORK2 & ",J0002 = '" & SqlStr(If(WORK_J0002.Trim() <> "", Mid(WORK_J0002, 1, 2).Trim(), "")) & "'"
+                            WORK2 = WORK2 & ",J0003 = '" & SqlStr(If(WORK_J0002.Trim() <> "", Mid(WORK_J0002, 3, 2).Trim(), "")) & "'"
+                            WORK2 = WORK2 & ",J0004 = '" & SqlStr(If(WORK_J0002.Trim() <> "", Mid(WORK_J0002, 5, 2).Trim(), "")) & "'"
                             If work_Year.Trim() <> "" And WORK_J0002.Trim() <> "" Then
                                 WORK2 = WORK2 & ",J0010 = '" & SqlStr(Refer("附表事業名", "中名称", "NENDO='" & strNENDO & "' AND 区分=2 AND CD='" & SqlStr(WORK_J0002.Trim()) & "'")) & "'"
                             Else
@@ -354,9 +354,9 @@ Partial Public Class FPDCLASSjH30
                                                            If(CDbl(strDIV) = 35, ARRY_3(0),
                                                            If(CDbl(strDIV) = 36, ARRY_3(9),
                                                            " ")))))))))))))))))).Trim()) & "'"
-                                WORK2 = WORK2 & ",'" & SqlStr(If(WORK_J0002.Trim() <> "", WORK_J0002.Substring(0, 2).Trim(), "")) & "'"
-                                WORK2 = WORK2 & ",'" & SqlStr(If(WORK_J0002.Trim() <> "", WORK_J0002.Substring(2, 2).Trim(), "")) & "'"
-                                WORK2 = WORK2 & ",'" & SqlStr(If(WORK_J0002.Trim() <> "", WORK_J0002.Substring(4, 2).Trim(), "")) & "'"
+                                WORK2 = WORK2 & ",'" & SqlStr(If(WORK_J0002.Trim() <> "", Mid(WORK_J0002, 1, 2).Trim(), "")) & "'"
+                                WORK2 = WORK2 & ",'" & SqlStr(If(WORK_J0002.Trim() <> "", Mid(WORK_J0002, 3, 2).Trim(), "")) & "'"
+                                WORK2 = WORK2 & ",'" & SqlStr(If(WORK_J0002.Trim() <> "", Mid(WORK_J0002, 5, 2).Trim(), "")) & "'"
                                 If work_Year.Trim() <> "" And WORK_J0002.Trim() <> "" Then
                                     WORK2 = WORK2 & ", '" & SqlStr(Refer("附表事業名", "中名称", "NENDO='" & strNENDO & "' AND 区分=2 AND CD='" & SqlStr(WORK_J0002.Trim()) & "'")) & "'"
                                 Else

@@ -204,11 +204,11 @@ Partial Public Class FPDCLASSjH30
 
                             ' J0002 to J0004 are two-character pieces of the untrimmed code at
                             ' positions 0, 2 and 4, so "010203" gives "01", "02" and "03". A
-                            ' non-blank code shorter than six characters throws
-                            ' ArgumentOutOfRangeException and ends the whole run.
-                            wSQL = wSQL & ",J0002 = '" & Replace(If(JJJ.Trim <> "", JJJ.Substring(0, 2).Trim, ""), "'", "''") & "'"
-                            wSQL = wSQL & ",J0003 = '" & Replace(If(JJJ.Trim <> "", JJJ.Substring(2, 2).Trim, ""), "'", "''") & "'"
-                            wSQL = wSQL & ",J0004 = '" & Replace(If(JJJ.Trim <> "", JJJ.Substring(4, 2).Trim, ""), "'", "''") & "'"
+                            ' non-blank code shorter than six characters gives shorter or empty
+                            ' pieces.
+                            wSQL = wSQL & ",J0002 = '" & Replace(If(JJJ.Trim <> "", Mid(JJJ, 1, 2).Trim, ""), "'", "''") & "'"
+                            wSQL = wSQL & ",J0003 = '" & Replace(If(JJJ.Trim <> "", Mid(JJJ, 3, 2).Trim, ""), "'", "''") & "'"
+                            wSQL = wSQL & ",J0004 = '" & Replace(If(JJJ.Trim <> "", Mid(JJJ, 5, 2).Trim, ""), "'", "''") & "'"
 
                             ' wNENDO always holds eight characters here, so only a blank code
                             ' leads to an empty business name.
@@ -283,9 +283,9 @@ Partial Public Class FPDCLASSjH30
                                 ' identical to the column list above, since the INSERT names its
                                 ' columns explicitly.
                                 wSQL = wSQL & ", '" & Replace((If(wTukiNo = 1, jGyouData(0), If(wTukiNo = 2, jGyouData(10), If(wTukiNo = 3, jGyouData(20), If(wTukiNo = 4, jGyouData(30), If(wTukiNo = 5, jGyouData(40), If(wTukiNo = 6, jGyouData(50), If(wTukiNo = 7, jGyouData(60), If(wTukiNo = 8, wDATA(0), If(wTukiNo = 9, wDATA(10), If(wTukiNo = 10, wDATAA(0), If(wTukiNo = 11, wDATAA(10), If(wTukiNo = 12, wDATAA(20), If(wTukiNo = 13, wDATAA(30), If(wTukiNo = 14, wDATAA(40), If(wTukiNo = 15, wDATAA(50), If(wTukiNo = 16, wDATAA(60), If(wTukiNo = 17, wDATAB(0), If(wTukiNo = 18, wDATAB(10), " "))))))))))))))))))).Trim, "'", "''") & "'"
-                                wSQL = wSQL & ",'" & Replace(If(JJJ.Trim <> "", JJJ.Substring(0, 2).Trim, ""), "'", "''") & "'"
-                                wSQL = wSQL & ",'" & Replace(If(JJJ.Trim <> "", JJJ.Substring(2, 2).Trim, ""), "'", "''") & "'"
-                                wSQL = wSQL & ",'" & Replace(If(JJJ.Trim <> "", JJJ.Substring(4, 2).Trim, ""), "'", "''") & "'"
+                                wSQL = wSQL & ",'" & Replace(If(JJJ.Trim <> "", Mid(JJJ, 1, 2).Trim, ""), "'", "''") & "'"
+                                wSQL = wSQL & ",'" & Replace(If(JJJ.Trim <> "", Mid(JJJ, 3, 2).Trim, ""), "'", "''") & "'"
+                                wSQL = wSQL & ",'" & Replace(If(JJJ.Trim <> "", Mid(JJJ, 5, 2).Trim, ""), "'", "''") & "'"
 
                                 If wNENDO.Trim <> "" And JJJ.Trim <> "" Then
                                     ' Here the code is trimmed before the lookup, as in the

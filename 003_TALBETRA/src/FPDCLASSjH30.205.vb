@@ -113,9 +113,9 @@ Partial Public Class FPDCLASSjH30
                                             If(insCnt = 36, data3(9),
                                             " ")))))))))))))))))).Trim()) & "'"
                             '大項目と中項目の設定
-                            SQL += ",J0002 = '" & EscapeSqlLiteral2(If(中項目.Trim() <> "", 中項目.Substring(0, 2).Trim(), "")) & "'"
-                            SQL += ",J0003 = '" & EscapeSqlLiteral2(If(中項目.Trim() <> "", 中項目.Substring(2, 2).Trim(), "")) & "'"
-                            SQL += ",J0004 = '" & EscapeSqlLiteral2(If(中項目.Trim() <> "", 中項目.Substring(4, 2).Trim(), "")) & "'"
+                            SQL += ",J0002 = '" & EscapeSqlLiteral2(If(中項目.Trim() <> "", Mid(中項目, 1, 2).Trim(), "")) & "'"
+                            SQL += ",J0003 = '" & EscapeSqlLiteral2(If(中項目.Trim() <> "", Mid(中項目, 3, 2).Trim(), "")) & "'"
+                            SQL += ",J0004 = '" & EscapeSqlLiteral2(If(中項目.Trim() <> "", Mid(中項目, 5, 2).Trim(), "")) & "'"
 
                             If nendo.Trim() <> "" And 中項目.Trim() <> "" Then
                                 SQL += ",J0010 = '" & EscapeSqlLiteral2(Refer("附表事業名", "中名称", "NENDO='" & tuki & "' AND 区分=2 AND CD='" & EscapeSqlLiteral2(中項目.Trim()) & "'")) & "'"
@@ -335,9 +335,9 @@ Partial Public Class FPDCLASSjH30
                                             If(insCnt = 36, data3(9),
                                             " ")))))))))))))))))).Trim()) & "'"
                                 '大項目と中項目の設定
-                                SQL += ",'" & EscapeSqlLiteral2(If(中項目.Trim() <> "", 中項目.Substring(0, 2).Trim(), "")) & "'"
-                                SQL += ",'" & EscapeSqlLiteral2(If(中項目.Trim() <> "", 中項目.Substring(2, 2).Trim(), "")) & "'"
-                                SQL += ",'" & EscapeSqlLiteral2(If(中項目.Trim() <> "", 中項目.Substring(4, 2).Trim(), "")) & "'"
+                                SQL += ",'" & EscapeSqlLiteral2(If(中項目.Trim() <> "", Mid(中項目, 1, 2).Trim(), "")) & "'"
+                                SQL += ",'" & EscapeSqlLiteral2(If(中項目.Trim() <> "", Mid(中項目, 3, 2).Trim(), "")) & "'"
+                                SQL += ",'" & EscapeSqlLiteral2(If(中項目.Trim() <> "", Mid(中項目, 5, 2).Trim(), "")) & "'"
                                 If nendo.Trim() <> "" And 中項目.Trim() <> "" Then
                                     SQL += ", '" & EscapeSqlLiteral2(Refer("附表事業名", "中名称", "NENDO='" & tuki & "' AND 区分=2 AND CD='" & EscapeSqlLiteral2(中項目.Trim()) & "'")) & "'"
                                 Else

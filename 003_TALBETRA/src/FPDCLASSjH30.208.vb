@@ -102,7 +102,7 @@ Partial Public Class FPDCLASSjH30
                                                                  If(Div = 33, 基本デ3(45),
                                                                   If(Div = 34, 基本デ3(54),
                                                                    If(Div = 35, 基本デ4(0),
-                                                                    If(Div = 36, 基本デ4(9), " ")))))))))))))))))), wJ0002 As String = If(wJ0001.Trim <> "", wJ0001.Substring(0, 2).Trim, ""), wJ0003 As String = If(wJ0001.Trim <> "", wJ0001.Substring(2, 2).Trim, ""), wJ0004 As String = If(wJ0001.Trim <> "", wJ0001.Substring(4, 2).Trim, "")
+                                                                    If(Div = 36, 基本デ4(9), " ")))))))))))))))))), wJ0002 As String = If(wJ0001.Trim <> "", Mid(wJ0001, 1, 2).Trim, ""), wJ0003 As String = If(wJ0001.Trim <> "", Mid(wJ0001, 3, 2).Trim, ""), wJ0004 As String = If(wJ0001.Trim <> "", Mid(wJ0001, 5, 2).Trim, "")
                             SQL = ""
                             SQL += "UPDATE JISY08F41B"
                             SQL += "   SET "

@@ -119,11 +119,11 @@ Partial Public Class FPDCLASSjH30
                                                  If(WKKEY = 24, w04F(10), " "))))))))).Trim, "'", "''") & "'"
                             ' The business code is split into two-character parts at positions 0,
                             ' 2 and 4 of the untrimmed value. For example, "010203" gives "01",
-                            ' "02" and "03". A non-blank code shorter than six characters makes
-                            ' Substring throw, which ends the whole run through the Catch.
-                            JISH09 = JISH09 & ",J0002 = '" & Replace(If(wHKBN.Trim <> "", wHKBN.Substring(0, 2).Trim, ""), "'", "''") & "'"
-                            JISH09 = JISH09 & ",J0003 = '" & Replace(If(wHKBN.Trim <> "", wHKBN.Substring(2, 2).Trim, ""), "'", "''") & "'"
-                            JISH09 = JISH09 & ",J0004 = '" & Replace(If(wHKBN.Trim <> "", wHKBN.Substring(4, 2).Trim, ""), "'", "''") & "'"
+                            ' "02" and "03". A non-blank code shorter than six characters gives
+                            ' shorter or empty parts.
+                            JISH09 = JISH09 & ",J0002 = '" & Replace(If(wHKBN.Trim <> "", Mid(wHKBN, 1, 2).Trim, ""), "'", "''") & "'"
+                            JISH09 = JISH09 & ",J0003 = '" & Replace(If(wHKBN.Trim <> "", Mid(wHKBN, 3, 2).Trim, ""), "'", "''") & "'"
+                            JISH09 = JISH09 & ",J0004 = '" & Replace(If(wHKBN.Trim <> "", Mid(wHKBN, 5, 2).Trim, ""), "'", "''") & "'"
 
                             ' wNENDO is always eight digits, so only a blank business code leads
                             ' to an empty J0010. The name is looked up for the same year with
@@ -278,9 +278,9 @@ Partial Public Class FPDCLASSjH30
                                                   If(WKKEY = 22, w03F(60),
                                                   If(WKKEY = 23, w04F(0),
                                                   If(WKKEY = 24, w04F(10), " "))))))))).trim(), "'", "''") & "'"
-                                JISH09 = JISH09 & ",'" & Replace(If(wHKBN.Trim <> "", wHKBN.Substring(0, 2).Trim, ""), "'", "''") & "'"
-                                JISH09 = JISH09 & ",'" & Replace(If(wHKBN.Trim <> "", wHKBN.Substring(2, 2).Trim, ""), "'", "''") & "'"
-                                JISH09 = JISH09 & ",'" & Replace(If(wHKBN.Trim <> "", wHKBN.Substring(4, 2).Trim, ""), "'", "''") & "'"
+                                JISH09 = JISH09 & ",'" & Replace(If(wHKBN.Trim <> "", Mid(wHKBN, 1, 2).Trim, ""), "'", "''") & "'"
+                                JISH09 = JISH09 & ",'" & Replace(If(wHKBN.Trim <> "", Mid(wHKBN, 3, 2).Trim, ""), "'", "''") & "'"
+                                JISH09 = JISH09 & ",'" & Replace(If(wHKBN.Trim <> "", Mid(wHKBN, 5, 2).Trim, ""), "'", "''") & "'"
 
                                 If wNENDO.Trim <> "" And wHKBN.Trim <> "" Then
                                     JISH09 = JISH09 & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wTargetNendo & "' AND 区分=2 AND CD='" & Replace(wHKBN.Trim, "'", "''") & "'"), "'", "''") & "'"

@@ -166,13 +166,12 @@ Partial Public Class FPDCLASSjH30
                             ' its two-character parts.
                             SQL &= ",J0001 = '" & Replace((If(WDIV = 1, f(0), If(WDIV = 2, f(10), If(WDIV = 3, f(20), If(WDIV = 4, f(30), If(WDIV = 5, f(40), If(WDIV = 6, f(50), If(WDIV = 7, f(60), If(WDIV = 8, iヘッダー(0), If(WDIV = 9, iヘッダー(10), " ")))))))))).Trim, "'", "''") & "'"
 
-                            ' A non-blank code must have at least six characters, or Substring
-                            ' throws and the whole run stops through the Catch. "010203" splits
-                            ' into "01", "02" and "03". Leading spaces are not trimmed first, so
-                            ' they shift the parts.
-                            SQL &= ",J0002 = '" & Replace(If(j0002.Trim <> "", j0002.Substring(0, 2).Trim, ""), "'", "''") & "'"
-                            SQL &= ",J0003 = '" & Replace(If(j0002.Trim <> "", j0002.Substring(2, 2).Trim, ""), "'", "''") & "'"
-                            SQL &= ",J0004 = '" & Replace(If(j0002.Trim <> "", j0002.Substring(4, 2).Trim, ""), "'", "''") & "'"
+                            ' A non-blank code shorter than six characters gives shorter or empty
+                            ' parts. "010203" splits into "01", "02" and "03". Leading spaces are
+                            ' not trimmed first, so they shift the parts.
+                            SQL &= ",J0002 = '" & Replace(If(j0002.Trim <> "", Mid(j0002, 1, 2).Trim, ""), "'", "''") & "'"
+                            SQL &= ",J0003 = '" & Replace(If(j0002.Trim <> "", Mid(j0002, 3, 2).Trim, ""), "'", "''") & "'"
+                            SQL &= ",J0004 = '" & Replace(If(j0002.Trim <> "", Mid(j0002, 5, 2).Trim, ""), "'", "''") & "'"
 
                             ' J0010 is the 中名称 looked up in 附表事業名 with 区分=2 for the full code and
                             ' the same year.
@@ -246,9 +245,9 @@ Partial Public Class FPDCLASSjH30
 
                                 SQL &= ", '" & Replace((If(WDIV = 1, f(0), If(WDIV = 2, f(10), If(WDIV = 3, f(20), If(WDIV = 4, f(30), If(WDIV = 5, f(40), If(WDIV = 6, f(50), If(WDIV = 7, f(60), If(WDIV = 8, iヘッダー(0), If(WDIV = 9, iヘッダー(10), " ")))))))))).Trim, "'", "''") & "'"
 
-                                SQL &= ",'" & Replace(If(j0002.Trim <> "", j0002.Substring(0, 2).Trim, ""), "'", "''") & "'"
-                                SQL &= ",'" & Replace(If(j0002.Trim <> "", j0002.Substring(2, 2).Trim, ""), "'", "''") & "'"
-                                SQL &= ",'" & Replace(If(j0002.Trim <> "", j0002.Substring(4, 2).Trim, ""), "'", "''") & "'"
+                                SQL &= ",'" & Replace(If(j0002.Trim <> "", Mid(j0002, 1, 2).Trim, ""), "'", "''") & "'"
+                                SQL &= ",'" & Replace(If(j0002.Trim <> "", Mid(j0002, 3, 2).Trim, ""), "'", "''") & "'"
+                                SQL &= ",'" & Replace(If(j0002.Trim <> "", Mid(j0002, 5, 2).Trim, ""), "'", "''") & "'"
                                 If WNENDO.Trim <> "" And j0002.Trim <> "" Then
                                     SQL &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & iWNENDO & "' AND 区分=2 AND CD='" & Replace(j0002.Trim, "'", "''") & "'"), "'", "''") & "'"
                                 Else

@@ -46,9 +46,9 @@ Partial Public Class FPDCLASSjH30
                             sSql = sSql & ",DIV = " & cnt
                             sSql = sSql & ",CHKKEY = '" & SqlQuoteText(dk3) & "'"
                             sSql = sSql & ",J0001 = '" & SqlQuoteText((If(dk2 = 31, ws1(0), If(dk2 = 32, ws1(9), If(dk2 = 33, ws1(18), If(dk2 = 34, ws1(27), If(dk2 = 35, ws1(36), If(dk2 = 36, ws1(45), If(dk2 = 37, ws1(54), If(dk2 = 38, ws2(0), If(dk2 = 39, ws2(9), " ")))))))))).Trim) & "'"
-                            sSql = sSql & ",J0002 = '" & SqlQuoteText((If(enddata.Trim <> "", enddata.Substring(0, 2).Trim, ""))) & "'"
-                            sSql = sSql & ",J0003 = '" & SqlQuoteText((If(enddata.Trim <> "", enddata.Substring(2, 2).Trim, ""))) & "'"
-                            sSql = sSql & ",J0004 = '" & SqlQuoteText((If(enddata.Trim <> "", enddata.Substring(4, 2).Trim, ""))) & "'"
+                            sSql = sSql & ",J0002 = '" & SqlQuoteText((If(enddata.Trim <> "", Mid(enddata, 1, 2).Trim, ""))) & "'"
+                            sSql = sSql & ",J0003 = '" & SqlQuoteText((If(enddata.Trim <> "", Mid(enddata, 3, 2).Trim, ""))) & "'"
+                            sSql = sSql & ",J0004 = '" & SqlQuoteText((If(enddata.Trim <> "", Mid(enddata, 5, 2).Trim, ""))) & "'"
                             If 年度1.Trim <> "" And enddata.Trim <> "" Then
                                 sSql = sSql & ",J0010 = '" & SqlQuoteText(Refer("附表事業名", "中名称", "NENDO='" & strYear & "' AND 区分=2 AND CD='" & SqlQuoteText(enddata.Trim) & "'")) & "'"
                             Else
@@ -102,9 +102,9 @@ Partial Public Class FPDCLASSjH30
                                 sSql = sSql & "," & cnt
                                 sSql = sSql & ",'" & SqlQuoteText(dk3) & "'"
                                 sSql = sSql & ", '" & SqlQuoteText((If(dk2 = 31, ws1(0), If(dk2 = 32, ws1(9), If(dk2 = 33, ws1(18), If(dk2 = 34, ws1(27), If(dk2 = 35, ws1(36), If(dk2 = 36, ws1(45), If(dk2 = 37, ws1(54), If(dk2 = 38, ws2(0), If(dk2 = 39, ws2(9), " ")))))))))).Trim) & "'"
-                                sSql = sSql & ",'" & SqlQuoteText((If(enddata.Trim <> "", enddata.Substring(0, 2).Trim, ""))) & "'"
-                                sSql = sSql & ",'" & SqlQuoteText((If(enddata.Trim <> "", enddata.Substring(2, 2).Trim, ""))) & "'"
-                                sSql = sSql & ",'" & SqlQuoteText((If(enddata.Trim <> "", enddata.Substring(4, 2).Trim, ""))) & "'"
+                                sSql = sSql & ",'" & SqlQuoteText((If(enddata.Trim <> "", Mid(enddata, 1, 2).Trim, ""))) & "'"
+                                sSql = sSql & ",'" & SqlQuoteText((If(enddata.Trim <> "", Mid(enddata, 3, 2).Trim, ""))) & "'"
+                                sSql = sSql & ",'" & SqlQuoteText((If(enddata.Trim <> "", Mid(enddata, 5, 2).Trim, ""))) & "'"
                                 If 年度1.Trim <> "" And enddata.Trim <> "" Then
                                     sSql = sSql & ", '" & SqlQuoteText(Refer("附表事業名", "中名称", "NENDO='" & strYear & "' AND 区分=2 AND CD='" & SqlQuoteText(enddata.Trim) & "'")) & "'"
                                 Else

@@ -71,15 +71,15 @@ Partial Public Class FPDCLASSjH30
                             sqlstr &= ",CHKKEY = '" & CHKKEY & "'"
                             sqlstr &= ",J0001 = '" & (If(bunrui = 46, zenjitu(0), If(bunrui = 47, zenjitu(9), If(bunrui = 48, zenjitu(18),
                                 If(bunrui = 49, zenjitu(27), If(bunrui = 50, zenjitu(36), If(bunrui = 51, zenjitu(45),
-                                If(bunrui = 52, zenjitu(54), If(bunrui = 53, zenjitu2(0), If(bunrui = 54, zenjitu2(9), " ")))))))))).Trim & "'"
+                                If(bunrui = 52, zenjitu(54), If(bunrui = 53, zenjitu2(0), If(bunrui = 54, zenjitu2(9), " ")))))))))).Trim.Replace("'", "''") & "'"
                             '補正状況欄CD（小）
-                            sqlstr &= ",J0002 = '" & (If(G補正状況欄.Trim <> "", G補正状況欄.Substring(0, 2).Trim, "")) & "'"
+                            sqlstr &= ",J0002 = '" & (If(G補正状況欄.Trim <> "", Mid(G補正状況欄, 1, 2).Trim.Replace("'", "''"), "")) & "'"
                             '補正状況欄CD（細目）
-                            sqlstr &= ",J0003 = '" & (If(G補正状況欄.Trim <> "", G補正状況欄.Substring(2, 2).Trim, "")) & "'"
+                            sqlstr &= ",J0003 = '" & (If(G補正状況欄.Trim <> "", Mid(G補正状況欄, 3, 2).Trim.Replace("'", "''"), "")) & "'"
                             '補正状況欄CD（枝番）
-                            sqlstr &= ",J0004 = '" & (If(G補正状況欄.Trim <> "", G補正状況欄.Substring(4, 2).Trim, "")) & "'"
+                            sqlstr &= ",J0004 = '" & (If(G補正状況欄.Trim <> "", Mid(G補正状況欄, 5, 2).Trim.Replace("'", "''"), "")) & "'"
                             If 年度.Trim <> "" And G補正状況欄.Trim <> "" Then
-                                sqlstr &= ",J0010 = '" & Refer("附表事業名", "中名称", "NENDO='" & Gnendo & "' AND 区分=2 AND CD='" & G補正状況欄.Trim & "'") & "'"   '中名称　取得
+                                sqlstr &= ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & Gnendo & "' AND 区分=2 AND CD='" & G補正状況欄.Trim.Replace("'", "''") & "'"), "'", "''") & "'"   '中名称　取得
                             Else
                                 sqlstr &= ",J0010 = ''"    '中名称　ブランク
                             End If
@@ -148,15 +148,15 @@ Partial Public Class FPDCLASSjH30
                                 sqlstr &= ",'" & CHKKEY & "'"
                                 sqlstr &= ", '" & (If(bunrui = 46, zenjitu(0), If(bunrui = 47, zenjitu(9), If(bunrui = 48, zenjitu(18),
                                     If(bunrui = 49, zenjitu(27), If(bunrui = 50, zenjitu(36), If(bunrui = 51, zenjitu(45),
-                                    If(bunrui = 52, zenjitu(54), If(bunrui = 53, zenjitu2(0), If(bunrui = 54, zenjitu2(9), " ")))))))))).Trim & "'"
+                                    If(bunrui = 52, zenjitu(54), If(bunrui = 53, zenjitu2(0), If(bunrui = 54, zenjitu2(9), " ")))))))))).Trim.Replace("'", "''") & "'"
                                 '補正状況欄CD（小）
-                                sqlstr &= ",'" & (If(G補正状況欄.Trim <> "", G補正状況欄.Substring(0, 2).Trim, "")) & "'"
+                                sqlstr &= ",'" & (If(G補正状況欄.Trim <> "", Mid(G補正状況欄, 1, 2).Trim.Replace("'", "''"), "")) & "'"
                                 '補正状況欄CD（細目）
-                                sqlstr &= ",'" & (If(G補正状況欄.Trim <> "", G補正状況欄.Substring(2, 2).Trim, "")) & "'"
+                                sqlstr &= ",'" & (If(G補正状況欄.Trim <> "", Mid(G補正状況欄, 3, 2).Trim.Replace("'", "''"), "")) & "'"
                                 '補正状況欄CD（枝番）
-                                sqlstr &= ",'" & (If(G補正状況欄.Trim <> "", G補正状況欄.Substring(4, 2).Trim, "")) & "'"
+                                sqlstr &= ",'" & (If(G補正状況欄.Trim <> "", Mid(G補正状況欄, 5, 2).Trim.Replace("'", "''"), "")) & "'"
                                 If 年度.Trim <> "" And G補正状況欄.Trim <> "" Then
-                                    sqlstr &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & Gnendo & "' AND 区分=2 AND CD='" & G補正状況欄.Trim & "'") & "'"
+                                    sqlstr &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & Gnendo & "' AND 区分=2 AND CD='" & G補正状況欄.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                                 Else
                                     sqlstr &= ",''"
                                 End If

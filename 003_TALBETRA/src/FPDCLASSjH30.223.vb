@@ -80,11 +80,11 @@ Partial Public Class FPDCLASSjH30
                             strSQL += ",J0001 = " & "'" & SqlText08021FZ(If(strDIV = 1, wkARR(00), If(strDIV = 2, wkARR(10), If(strDIV = 3, wkARR(20), If(strDIV = 4, wkARR(30), If(strDIV = 5, wkARR(40),
                                                        If(strDIV = 6, wkARR(50), If(strDIV = 7, wkARR(60), If(strDIV = 8, wkJISYFDW2F2(0), If(strDIV = 9, wkJISYFDW2F2(10), " "))))))))).Trim()) & "'"
                             'J0002
-                            strSQL += ",J0002 = " & "'" & SqlText08021FZ(If(wkJ類型.Trim <> "", wkJ類型.Substring(0, 2).Trim, "")) & "'"
+                            strSQL += ",J0002 = " & "'" & SqlText08021FZ(If(wkJ類型.Trim <> "", Mid(wkJ類型, 1, 2).Trim, "")) & "'"
                             'J0003
-                            strSQL += ",J0003 = " & "'" & SqlText08021FZ(If(wkJ類型.Trim <> "", wkJ類型.Substring(2, 2).Trim, "")) & "'"
+                            strSQL += ",J0003 = " & "'" & SqlText08021FZ(If(wkJ類型.Trim <> "", Mid(wkJ類型, 3, 2).Trim, "")) & "'"
                             'J0004
-                            strSQL += ",J0004 = " & "'" & SqlText08021FZ(If(wkJ類型.Trim <> "", wkJ類型.Substring(4, 2).Trim, "")) & "'"
+                            strSQL += ",J0004 = " & "'" & SqlText08021FZ(If(wkJ類型.Trim <> "", Mid(wkJ類型, 5, 2).Trim, "")) & "'"
                             'J0010
                             If strサービス実施年月.Trim <> "" And wkJ類型.Trim <> "" Then
                                 strSQL += ",J0010 = " & "'" & SqlText08021FZ(Convert.ToString(Refer("附表事業名", "中名称", "NENDO='" & str年度 & "' AND 区分=2 AND CD='" & SqlText08021FZ(wkJ類型.Trim) & "'"))) & "'"
@@ -169,11 +169,11 @@ Partial Public Class FPDCLASSjH30
                                 strSQL += ", '" & SqlText08021FZ(If(strDIV = 1, wkARR(00), If(strDIV = 2, wkARR(10), If(strDIV = 3, wkARR(20), If(strDIV = 4, wkARR(30), If(strDIV = 5, wkARR(40),
                                                    If(strDIV = 6, wkARR(50), If(strDIV = 7, wkARR(60), If(strDIV = 8, wkJISYFDW2F2(0), If(strDIV = 9, wkJISYFDW2F2(10), " "))))))))).Trim) & "'"
                                 'J0002
-                                strSQL += ",'" & SqlText08021FZ(If(wkJ類型.Trim <> "", wkJ類型.Substring(0, 2).Trim, "")) & "'"
+                                strSQL += ",'" & SqlText08021FZ(If(wkJ類型.Trim <> "", Mid(wkJ類型, 1, 2).Trim, "")) & "'"
                                 'J0003
-                                strSQL += ",'" & SqlText08021FZ(If(wkJ類型.Trim <> "", wkJ類型.Substring(2, 2).Trim, "")) & "'"
+                                strSQL += ",'" & SqlText08021FZ(If(wkJ類型.Trim <> "", Mid(wkJ類型, 3, 2).Trim, "")) & "'"
                                 'J0004
-                                strSQL += ",'" & SqlText08021FZ(If(wkJ類型.Trim <> "", wkJ類型.Substring(4, 2).Trim, "")) & "'"
+                                strSQL += ",'" & SqlText08021FZ(If(wkJ類型.Trim <> "", Mid(wkJ類型, 5, 2).Trim, "")) & "'"
                                 'J0010
                                 If strサービス実施年月.Trim <> "" And wkJ類型.Trim <> "" Then
                                     strSQL += ", '" & SqlText08021FZ(Convert.ToString(Refer("附表事業名", "中名称", "NENDO='" & str年度 & "' AND 区分=2 AND CD='" & SqlText08021FZ(wkJ類型.Trim) & "'"))) & "'"

@@ -101,11 +101,11 @@ Partial Public Class FPDCLASSjH30
                             wheresql += ",CHKKEY = '" & QuoteSqlText3(wChkKey) & "'"                                                                                         'CHKKEY
                             wheresql += ",J0001 = '" & QuoteSqlText3(WK給付ｻｰﾋﾞｽの種類及び内容.Trim) & "'"                                                                    '0001
                             ' The service code is cut into 2-character pieces at offsets 0, 2 and
-                            ' 4. A non-blank code shorter than 6 characters makes Substring throw,
-                            ' and the whole run stops at the Catch.
-                            wheresql += ",J0002 = '" & QuoteSqlText3(If(WK給付ｻｰﾋﾞｽの種類及び内容.Trim <> "", WK給付ｻｰﾋﾞｽの種類及び内容.Substring(0, 2).Trim, "")) & "'"         'エリア毎に明細の内訳(事業区分)部、0002
-                            wheresql += ",J0003 = '" & QuoteSqlText3(If(WK給付ｻｰﾋﾞｽの種類及び内容.Trim <> "", WK給付ｻｰﾋﾞｽの種類及び内容.Substring(2, 2).Trim, "")) & "'"         'エリア毎に明細の内訳(所管局)部、0003
-                            wheresql += ",J0004 = '" & QuoteSqlText3(If(WK給付ｻｰﾋﾞｽの種類及び内容.Trim <> "", WK給付ｻｰﾋﾞｽの種類及び内容.Substring(4, 2).Trim, "")) & "'"         'エリア毎に明細の内訳(大分類)部、0004
+                            ' 4. A non-blank code shorter than 6 characters gives shorter or empty
+                            ' pieces.
+                            wheresql += ",J0002 = '" & QuoteSqlText3(If(WK給付ｻｰﾋﾞｽの種類及び内容.Trim <> "", Mid(WK給付ｻｰﾋﾞｽの種類及び内容, 1, 2).Trim, "")) & "'"         'エリア毎に明細の内訳(事業区分)部、0002
+                            wheresql += ",J0003 = '" & QuoteSqlText3(If(WK給付ｻｰﾋﾞｽの種類及び内容.Trim <> "", Mid(WK給付ｻｰﾋﾞｽの種類及び内容, 3, 2).Trim, "")) & "'"         'エリア毎に明細の内訳(所管局)部、0003
+                            wheresql += ",J0004 = '" & QuoteSqlText3(If(WK給付ｻｰﾋﾞｽの種類及び内容.Trim <> "", Mid(WK給付ｻｰﾋﾞｽの種類及び内容, 5, 2).Trim, "")) & "'"         'エリア毎に明細の内訳(大分類)部、0004
                             ' The name lookup runs only when a service code exists. Otherwise
                             ' J0010 is stored as an empty string.
                             If WORK年度.Trim <> "" And WK給付ｻｰﾋﾞｽの種類及び内容.Trim <> "" Then
@@ -191,9 +191,9 @@ Partial Public Class FPDCLASSjH30
                                                             And wiDiv <= 51, wiDiv + 9, wiDiv - 6)                  '2次元目
                                 wheresql += ",'" & QuoteSqlText3(wChkKey) & "'"                    'CHKKEY
                                 wheresql += ", '" & QuoteSqlText3(WK給付ｻｰﾋﾞｽの種類及び内容.Trim) & "'"                                                                    '0001
-                                wheresql += ",'" & QuoteSqlText3(If(WK給付ｻｰﾋﾞｽの種類及び内容.Trim <> "", WK給付ｻｰﾋﾞｽの種類及び内容.Substring(0, 2).Trim, "")) & "'"         'エリア毎に明細の内訳(事業区分)部、0002
-                                wheresql += ",'" & QuoteSqlText3(If(WK給付ｻｰﾋﾞｽの種類及び内容.Trim <> "", WK給付ｻｰﾋﾞｽの種類及び内容.Substring(2, 2).Trim, "")) & "'"         'エリア毎に明細の内訳(所管局)部、0003
-                                wheresql += ",'" & QuoteSqlText3(If(WK給付ｻｰﾋﾞｽの種類及び内容.Trim <> "", WK給付ｻｰﾋﾞｽの種類及び内容.Substring(4, 2).Trim, "")) & "'"         'エリア毎に明細の内訳(大分類)部、0004
+                                wheresql += ",'" & QuoteSqlText3(If(WK給付ｻｰﾋﾞｽの種類及び内容.Trim <> "", Mid(WK給付ｻｰﾋﾞｽの種類及び内容, 1, 2).Trim, "")) & "'"         'エリア毎に明細の内訳(事業区分)部、0002
+                                wheresql += ",'" & QuoteSqlText3(If(WK給付ｻｰﾋﾞｽの種類及び内容.Trim <> "", Mid(WK給付ｻｰﾋﾞｽの種類及び内容, 3, 2).Trim, "")) & "'"         'エリア毎に明細の内訳(所管局)部、0003
+                                wheresql += ",'" & QuoteSqlText3(If(WK給付ｻｰﾋﾞｽの種類及び内容.Trim <> "", Mid(WK給付ｻｰﾋﾞｽの種類及び内容, 5, 2).Trim, "")) & "'"         'エリア毎に明細の内訳(大分類)部、0004
                                 If WORK年度.Trim <> "" And WK給付ｻｰﾋﾞｽの種類及び内容.Trim <> "" Then
                                     wheresql += ", '" & QuoteSqlText3(Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" _
                                      & QuoteSqlText3(WK給付ｻｰﾋﾞｽの種類及び内容.Trim) & "'")) & "'"                                                                      '0010

@@ -58,9 +58,9 @@ Partial Public Class FPDCLASSjH30
                             strSQL = strSQL & ",DIVY7 = " & If(((strDIV >= 1 And strDIV <= 6) Or (strDIV >= 16 And strDIV <= 21) Or (strDIV >= 31 And strDIV <= 36) Or (strDIV >= 46 And strDIV <= 51)), strDIV + 9, strDIV - 6)
                             strSQL = strSQL & ",CHKKEY = '" & SqlStr(strCHKKEY) & "'"
                             strSQL = strSQL & ",J0001 = '" & SqlStr(str事業名.Trim) & "'"
-                            strSQL = strSQL & ",J0002 = '" & SqlStr(If(str検診７.Trim <> "", str検診７.Substring(0, 2).Trim, "")) & "'"
-                            strSQL = strSQL & ",J0003 = '" & SqlStr(If(str検診７.Trim <> "", str検診７.Substring(2, 2).Trim, "")) & "'"
-                            strSQL = strSQL & ",J0004 = '" & SqlStr(If(str検診７.Trim <> "", str検診７.Substring(4, 2).Trim, "")) & "'"
+                            strSQL = strSQL & ",J0002 = '" & SqlStr(If(str検診７.Trim <> "", Mid(str検診７, 1, 2).Trim, "")) & "'"
+                            strSQL = strSQL & ",J0003 = '" & SqlStr(If(str検診７.Trim <> "", Mid(str検診７, 3, 2).Trim, "")) & "'"
+                            strSQL = strSQL & ",J0004 = '" & SqlStr(If(str検診７.Trim <> "", Mid(str検診７, 5, 2).Trim, "")) & "'"
                             If 年度.Trim <> "" And str検診７.Trim <> "" Then
                                 strSQL = strSQL & ",J0010 = '" & SqlStr(Refer("附表事業名", "中名称", "NENDO='" & str年度 & "' AND 区分=2 AND CD='" & SqlStr(str検診７.Trim) & "'")) & "'"
                             Else
@@ -179,9 +179,9 @@ Partial Public Class FPDCLASSjH30
                                 strSQL = strSQL & "," & If(((strDIV >= 1 And strDIV <= 6) Or (strDIV >= 16 And strDIV <= 21) Or (strDIV >= 31 And strDIV <= 36) Or (strDIV >= 46 And strDIV <= 51)), strDIV + 9, strDIV - 6)
                                 strSQL = strSQL & ",'" & SqlStr(strCHKKEY) & "'"
                                 strSQL = strSQL & ", '" & SqlStr(str事業名.Trim) & "'"
-                                strSQL = strSQL & ",'" & SqlStr(If(str検診７.Trim <> "", str検診７.Substring(0, 2).Trim, "")) & "'"
-                                strSQL = strSQL & ",'" & SqlStr(If(str検診７.Trim <> "", str検診７.Substring(2, 2).Trim, "")) & "'"
-                                strSQL = strSQL & ",'" & SqlStr(If(str検診７.Trim <> "", str検診７.Substring(4, 2).Trim, "")) & "'"
+                                strSQL = strSQL & ",'" & SqlStr(If(str検診７.Trim <> "", Mid(str検診７, 1, 2).Trim, "")) & "'"
+                                strSQL = strSQL & ",'" & SqlStr(If(str検診７.Trim <> "", Mid(str検診７, 3, 2).Trim, "")) & "'"
+                                strSQL = strSQL & ",'" & SqlStr(If(str検診７.Trim <> "", Mid(str検診７, 5, 2).Trim, "")) & "'"
                                 If 年度.Trim <> "" And str検診７.Trim <> "" Then
                                     strSQL = strSQL & ", '" & SqlStr(Refer("附表事業名", "中名称", "NENDO='" & str年度 & "' AND 区分=2 AND CD='" & SqlStr(str検診７.Trim) & "'")) & "'"
                                 Else

@@ -95,9 +95,9 @@ Partial Public Class FPDCLASSjH30
                             SqlStr += ",DIV = " & ct2  '見出区分
                             SqlStr += ",CHKKEY = '" & QuoteSqlText4(wCHKKEY) & "'"
                             SqlStr += ",J0001 = '" & QuoteSqlText4(If(w対象年月 = 28, JISYFDWArray(0), If(w対象年月 = 29, JISYFDWArray(9), If(w対象年月 = 30, JISYFDWArray(18), If(w対象年月 = 31, JISYFDWArray(27), If(w対象年月 = 32, JISYFDWArray(36), If(w対象年月 = 33, JISYFDWArray(45), If(w対象年月 = 34, JISYFDWArray(54), " "))))))).Trim) & "'"
-                            SqlStr += ",J0002 = '" & QuoteSqlText4(If(w事業.Trim <> "", w事業.Substring(0, 2).Trim, "")) & "'"
-                            SqlStr += ",J0003 = '" & QuoteSqlText4(If(w事業.Trim <> "", w事業.Substring(2, 2).Trim, "")) & "'"
-                            SqlStr += ",J0004 = '" & QuoteSqlText4(If(w事業.Trim <> "", w事業.Substring(4, 2).Trim, "")) & "'"
+                            SqlStr += ",J0002 = '" & QuoteSqlText4(If(w事業.Trim <> "", Mid(w事業, 1, 2).Trim, "")) & "'"
+                            SqlStr += ",J0003 = '" & QuoteSqlText4(If(w事業.Trim <> "", Mid(w事業, 3, 2).Trim, "")) & "'"
+                            SqlStr += ",J0004 = '" & QuoteSqlText4(If(w事業.Trim <> "", Mid(w事業, 5, 2).Trim, "")) & "'"
                             'dbJICSの附表事業名マスタの名称をセット                     'add 2018/02/02
                             If wNeng2.Trim <> "" And w事業.Trim <> "" Then
                                 SqlStr += ",J0010 = '" & QuoteSqlText4(Refer("附表事業名", "中名称", "NENDO='" & wNeng & "' AND 区分=2 AND CD='" & QuoteSqlText4(w事業.Trim) & "'")) & "'"
@@ -152,9 +152,9 @@ Partial Public Class FPDCLASSjH30
                                 SqlStr += "," & ct2                                                  '見出区分
                                 SqlStr += ",'" & QuoteSqlText4(wCHKKEY) & "'"
                                 SqlStr += ", '" & QuoteSqlText4(If(w対象年月 = 28, JISYFDWArray(0), If(w対象年月 = 29, JISYFDWArray(9), If(w対象年月 = 30, JISYFDWArray(18), If(w対象年月 = 31, JISYFDWArray(27), If(w対象年月 = 32, JISYFDWArray(36), If(w対象年月 = 33, JISYFDWArray(45), If(w対象年月 = 34, JISYFDWArray(54), " "))))))).Trim) & "'"
-                                SqlStr += ",'" & QuoteSqlText4(If(w事業.Trim <> "", w事業.Substring(0, 2).Trim, "")) & "'"  '事業1. 15-16
-                                SqlStr += ",'" & QuoteSqlText4(If(w事業.Trim <> "", w事業.Substring(2, 2).Trim, "")) & "'"  '事業2. 17-18
-                                SqlStr += ",'" & QuoteSqlText4(If(w事業.Trim <> "", w事業.Substring(4, 2).Trim, "")) & "'"  '事業3. 19-20
+                                SqlStr += ",'" & QuoteSqlText4(If(w事業.Trim <> "", Mid(w事業, 1, 2).Trim, "")) & "'"  '事業1. 15-16
+                                SqlStr += ",'" & QuoteSqlText4(If(w事業.Trim <> "", Mid(w事業, 3, 2).Trim, "")) & "'"  '事業2. 17-18
+                                SqlStr += ",'" & QuoteSqlText4(If(w事業.Trim <> "", Mid(w事業, 5, 2).Trim, "")) & "'"  '事業3. 19-20
                                 'dbJICSの附表事業名マスタの名称をセット                     'add 2018/02/02
                                 If wNeng2.Trim <> "" And w事業.Trim <> "" Then
                                     SqlStr += ", '" & QuoteSqlText4(Refer("附表事業名", "中名称", "NENDO='" & wNeng & "' AND 区分=2 AND CD='" & QuoteSqlText4(w事業.Trim) & "'")) & "'"

@@ -136,9 +136,9 @@ Partial Public Class FPDCLASSjH30
                             strsql &= ",CHKKEY = '" & EscapeSqlText(JFKEY2對象) & "'"
 
                             strsql &= ",J0001 = '" & EscapeSqlText(If(別紙番号 = 1, J0011_20(0), If(別紙番号 = 2, J0011_20(10), If(別紙番号 = 3, J0011_20(20), If(別紙番号 = 4, J0011_20(30), If(別紙番号 = 5, J0011_20(40), If(別紙番号 = 6, J0011_20(50), If(別紙番号 = 7, J0011_20(60), " "))))))).Trim) & "'"
-                            strsql &= ",J0002 = '" & EscapeSqlText(If(別紙番号ＣＤ.Trim <> "", 別紙番号ＣＤ.Substring(0, 2).Trim, "")) & "'"
-                            strsql &= ",J0003 = '" & EscapeSqlText(If(別紙番号ＣＤ.Trim <> "", 別紙番号ＣＤ.Substring(2, 2).Trim, "")) & "'"
-                            strsql &= ",J0004 = '" & EscapeSqlText(If(別紙番号ＣＤ.Trim <> "", 別紙番号ＣＤ.Substring(4, 2).Trim, "")) & "'"
+                            strsql &= ",J0002 = '" & EscapeSqlText(If(別紙番号ＣＤ.Trim <> "", Mid(別紙番号ＣＤ, 1, 2).Trim, "")) & "'"
+                            strsql &= ",J0003 = '" & EscapeSqlText(If(別紙番号ＣＤ.Trim <> "", Mid(別紙番号ＣＤ, 3, 2).Trim, "")) & "'"
+                            strsql &= ",J0004 = '" & EscapeSqlText(If(別紙番号ＣＤ.Trim <> "", Mid(別紙番号ＣＤ, 5, 2).Trim, "")) & "'"
                             If 年度.Trim <> "" And 別紙番号ＣＤ.Trim <> "" Then
                                 strsql &= ",J0010 = '" & EscapeSqlText(Refer("附表事業名", "中名称", "NENDO='" & s年度 & "'" & " AND 区分=2 AND CD='" & EscapeSqlText(別紙番号ＣＤ.Trim) & "'")) & "'"
                             Else
@@ -192,9 +192,9 @@ Partial Public Class FPDCLASSjH30
                                 strsql &= "," & 別紙番号
                                 strsql &= ",'" & EscapeSqlText(JFKEY2對象) & "'"
                                 strsql &= ", '" & EscapeSqlText(If(別紙番号 = 1, J0011_20(0), If(別紙番号 = 2, J0011_20(10), If(別紙番号 = 3, J0011_20(20), If(別紙番号 = 4, J0011_20(30), If(別紙番号 = 5, J0011_20(40), If(別紙番号 = 6, J0011_20(50), If(別紙番号 = 7, J0011_20(60), " "))))))).Trim) & "'"
-                                strsql &= ",'" & EscapeSqlText(If(別紙番号ＣＤ.Trim <> "", 別紙番号ＣＤ.Substring(0, 2).Trim, "")) & "'"
-                                strsql &= ",'" & EscapeSqlText(If(別紙番号ＣＤ.Trim <> "", 別紙番号ＣＤ.Substring(2, 2).Trim, "")) & "'"
-                                strsql &= ",'" & EscapeSqlText(If(別紙番号ＣＤ.Trim <> "", 別紙番号ＣＤ.Substring(4, 2).Trim, "")) & "'"
+                                strsql &= ",'" & EscapeSqlText(If(別紙番号ＣＤ.Trim <> "", Mid(別紙番号ＣＤ, 1, 2).Trim, "")) & "'"
+                                strsql &= ",'" & EscapeSqlText(If(別紙番号ＣＤ.Trim <> "", Mid(別紙番号ＣＤ, 3, 2).Trim, "")) & "'"
+                                strsql &= ",'" & EscapeSqlText(If(別紙番号ＣＤ.Trim <> "", Mid(別紙番号ＣＤ, 5, 2).Trim, "")) & "'"
                                 If 年度.Trim <> "" And 別紙番号ＣＤ.Trim <> "" Then
                                     strsql &= ", '" & EscapeSqlText(Refer("附表事業名", "中名称", "NENDO='" & s年度 & "'" & " AND 区分=2 AND CD='" & EscapeSqlText(別紙番号ＣＤ.Trim) & "'")) & "'"
                                 Else

@@ -70,9 +70,9 @@ Partial Public Class FPDCLASSjH30
                                            If(Key = 23, J0010info(36),
                                            If(Key = 24, J0010info(45),
                                            If(Key = 25, J0010info(54), " ")))))))).Trim) & "'"
-                            sCMD = sCMD & ",J0002 = '" & SqlLiteral(If(J0001.Trim <> "", J0001.Substring(0, 2).Trim, "")) & "'"
-                            sCMD = sCMD & ",J0003 = '" & SqlLiteral(If(J0001.Trim <> "", J0001.Substring(2, 2).Trim, "")) & "'"
-                            sCMD = sCMD & ",J0004 = '" & SqlLiteral(If(J0001.Trim <> "", J0001.Substring(4, 2).Trim, "")) & "'"
+                            sCMD = sCMD & ",J0002 = '" & SqlLiteral(If(J0001.Trim <> "", Mid(J0001, 1, 2).Trim, "")) & "'"
+                            sCMD = sCMD & ",J0003 = '" & SqlLiteral(If(J0001.Trim <> "", Mid(J0001, 3, 2).Trim, "")) & "'"
+                            sCMD = sCMD & ",J0004 = '" & SqlLiteral(If(J0001.Trim <> "", Mid(J0001, 5, 2).Trim, "")) & "'"
                             If wNENDO.Trim <> "" And J0001.Trim <> "" Then
                                 sCMD = sCMD & ",J0010 = '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & wNENDO & "' AND 区分=2 AND CD='" & SqlLiteral(J0001.Trim) & "'")) & "'"
                             Else
@@ -179,9 +179,9 @@ Partial Public Class FPDCLASSjH30
                                            If(Key = 23, J0010info(36),
                                            If(Key = 24, J0010info(45),
                                            If(Key = 25, J0010info(54), " ")))))))).Trim) & "'"
-                                sCMD = sCMD & ",'" & SqlLiteral(If(J0001.Trim <> "", J0001.Substring(0, 2).Trim, "")) & "'"
-                                sCMD = sCMD & ",'" & SqlLiteral(If(J0001.Trim <> "", J0001.Substring(2, 2).Trim, "")) & "'"
-                                sCMD = sCMD & ",'" & SqlLiteral(If(J0001.Trim <> "", J0001.Substring(4, 2).Trim, "")) & "'"
+                                sCMD = sCMD & ",'" & SqlLiteral(If(J0001.Trim <> "", Mid(J0001, 1, 2).Trim, "")) & "'"
+                                sCMD = sCMD & ",'" & SqlLiteral(If(J0001.Trim <> "", Mid(J0001, 3, 2).Trim, "")) & "'"
+                                sCMD = sCMD & ",'" & SqlLiteral(If(J0001.Trim <> "", Mid(J0001, 5, 2).Trim, "")) & "'"
                                 If wNENDO.Trim <> "" And J0001.Trim <> "" Then
                                     sCMD = sCMD & ", '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & wNENDO & "' AND 区分=2 AND CD='" & SqlLiteral(J0001.Trim) & "'")) & "'"
                                 Else

@@ -70,11 +70,11 @@ Partial Public Class FPDCLASSjH30
                             wSQL += ",CHKKEY = '" & wCHKKEY.Replace("'", "''") & "'"
 
                             wSQL += ",J0001 = '" & If(wDIV = 28, wROW(0), If(wDIV = 29, wROW(9), If(wDIV = 30, wROW(18), If(wDIV = 31, wROW(27), If(wDIV = 32, wROW(36), If(wDIV = 33, wROW(45), If(wDIV = 34, wROW(54), " "))))))).Trim.Replace("'", "''") & "'"
-                            ' A non-blank code must be at least six characters long. It is split
-                            ' into three two-character parts, and a shorter code throws.
-                            wSQL += ",J0002 = '" & If(wJ0011.Trim <> "", wJ0011.Substring(0, 2).Trim, "").Replace("'", "''") & "'"
-                            wSQL += ",J0003 = '" & If(wJ0011.Trim <> "", wJ0011.Substring(2, 2).Trim, "").Replace("'", "''") & "'"
-                            wSQL += ",J0004 = '" & If(wJ0011.Trim <> "", wJ0011.Substring(4, 2).Trim, "").Replace("'", "''") & "'"
+                            ' A non-blank code is split into three two-character parts, and a
+                            ' shorter code gives shorter or empty parts.
+                            wSQL += ",J0002 = '" & If(wJ0011.Trim <> "", Mid(wJ0011, 1, 2).Trim, "").Replace("'", "''") & "'"
+                            wSQL += ",J0003 = '" & If(wJ0011.Trim <> "", Mid(wJ0011, 3, 2).Trim, "").Replace("'", "''") & "'"
+                            wSQL += ",J0004 = '" & If(wJ0011.Trim <> "", Mid(wJ0011, 5, 2).Trim, "").Replace("'", "''") & "'"
                             ' The business name for J0010 is looked up by year and code. It stays
                             ' empty when the code is blank.
                             If wH1Y.Trim <> "" And wJ0011.Trim <> "" Then
@@ -140,9 +140,9 @@ Partial Public Class FPDCLASSjH30
                                 wSQL += ",'" & wCHKKEY.Replace("'", "''") & "'"
 
                                 wSQL += ", '" & If(wDIV = 28, wROW(0), If(wDIV = 29, wROW(9), If(wDIV = 30, wROW(18), If(wDIV = 31, wROW(27), If(wDIV = 32, wROW(36), If(wDIV = 33, wROW(45), If(wDIV = 34, wROW(54), " "))))))).Trim.Replace("'", "''") & "'"
-                                wSQL += ",'" & If(wJ0011.Trim <> "", wJ0011.Substring(0, 2).Trim, "").Replace("'", "''") & "'"
-                                wSQL += ",'" & If(wJ0011.Trim <> "", wJ0011.Substring(2, 2).Trim, "").Replace("'", "''") & "'"
-                                wSQL += ",'" & If(wJ0011.Trim <> "", wJ0011.Substring(4, 2).Trim, "").Replace("'", "''") & "'"
+                                wSQL += ",'" & If(wJ0011.Trim <> "", Mid(wJ0011, 1, 2).Trim, "").Replace("'", "''") & "'"
+                                wSQL += ",'" & If(wJ0011.Trim <> "", Mid(wJ0011, 3, 2).Trim, "").Replace("'", "''") & "'"
+                                wSQL += ",'" & If(wJ0011.Trim <> "", Mid(wJ0011, 5, 2).Trim, "").Replace("'", "''") & "'"
                                 If wH1Y.Trim <> "" And wJ0011.Trim <> "" Then
                                     wSQL += ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & wJ0011.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                                 Else

@@ -61,11 +61,10 @@ Partial Public Class FPDCLASSjH30
                             z &= ",CHKKEY = '" & Replace(bufCheckKey, "'", "''") & "'"
                             z &= ",J0001 = '" & Replace(If(bufDIV = 1, bufBuf(0), If(bufDIV = 2, bufBuf(10), If(bufDIV = 3, bufBuf(20), If(bufDIV = 4, bufBuf(30), If(bufDIV = 5, bufBuf(40), If(bufDIV = 6, bufBuf(50), If(bufDIV = 7, bufBuf(60), " "))))))).Trim(), "'", "''") & "'" '事業名
                             ' The code is split into three two-character parts. A non-blank code
-                            ' shorter than six characters makes Substring throw, and the Catch
-                            ' then ends the whole import.
-                            z &= ",J0002 = '" & Replace(If(bufJIGYO.Trim <> "", bufJIGYO.Substring(0, 2).Trim, ""), "'", "''") & "'" '大分類
-                            z &= ",J0003 = '" & Replace(If(bufJIGYO.Trim <> "", bufJIGYO.Substring(2, 2).Trim, ""), "'", "''") & "'" '中分類
-                            z &= ",J0004 = '" & Replace(If(bufJIGYO.Trim <> "", bufJIGYO.Substring(4, 2).Trim, ""), "'", "''") & "'" '小分類
+                            ' shorter than six characters gives shorter or empty parts.
+                            z &= ",J0002 = '" & Replace(If(bufJIGYO.Trim <> "", Mid(bufJIGYO, 1, 2).Trim, ""), "'", "''") & "'" '大分類
+                            z &= ",J0003 = '" & Replace(If(bufJIGYO.Trim <> "", Mid(bufJIGYO, 3, 2).Trim, ""), "'", "''") & "'" '中分類
+                            z &= ",J0004 = '" & Replace(If(bufJIGYO.Trim <> "", Mid(bufJIGYO, 5, 2).Trim, ""), "'", "''") & "'" '小分類
                             If bufNendo.Trim <> "" And bufJIGYO.Trim <> "" Then
                                 ' The name comes from 附表事業名 for the same year with 区分=2. A blank
                                 ' code leaves J0010 empty.
@@ -128,9 +127,9 @@ Partial Public Class FPDCLASSjH30
                                 z &= "," & i
                                 z &= ",'" & Replace(bufCheckKey, "'", "''") & "'"
                                 z &= ", '" & Replace(If(bufDIV = 1, bufBuf(0), If(bufDIV = 2, bufBuf(10), If(bufDIV = 3, bufBuf(20), If(bufDIV = 4, bufBuf(30), If(bufDIV = 5, bufBuf(40), If(bufDIV = 6, bufBuf(50), If(bufDIV = 7, bufBuf(60), " "))))))).Trim(), "'", "''") & "'" '事業名
-                                z &= ",'" & Replace(If(bufJIGYO.Trim <> "", bufJIGYO.Substring(0, 2).Trim, ""), "'", "''") & "'" '大分類
-                                z &= ",'" & Replace(If(bufJIGYO.Trim <> "", bufJIGYO.Substring(2, 2).Trim, ""), "'", "''") & "'" '中分類
-                                z &= ",'" & Replace(If(bufJIGYO.Trim <> "", bufJIGYO.Substring(4, 2).Trim, ""), "'", "''") & "'" '小分類
+                                z &= ",'" & Replace(If(bufJIGYO.Trim <> "", Mid(bufJIGYO, 1, 2).Trim, ""), "'", "''") & "'" '大分類
+                                z &= ",'" & Replace(If(bufJIGYO.Trim <> "", Mid(bufJIGYO, 3, 2).Trim, ""), "'", "''") & "'" '中分類
+                                z &= ",'" & Replace(If(bufJIGYO.Trim <> "", Mid(bufJIGYO, 5, 2).Trim, ""), "'", "''") & "'" '小分類
                                 If bufNendo.Trim <> "" And bufJIGYO.Trim <> "" Then
                                     z &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & bufJISY08032F11Nendo & "' AND 区分=2 AND CD='" & Replace(bufJIGYO.Trim(), "'", "''") & "'"), "'", "''") & "'" '事業名称
                                 Else

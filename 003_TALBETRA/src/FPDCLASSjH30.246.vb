@@ -79,12 +79,11 @@ Partial Public Class FPDCLASSjH30
                             strSQL += ",DIV = " & div
                             strSQL += ",CHKKEY = '" & QuoteSqlText(w区分CHKKEY) & "'"
                             strSQL += ",J0001 = '" & QuoteSqlText((If(w事業区分 = 19, w事業CD(0), If(w事業区分 = 20, w事業CD(9), If(w事業区分 = 21, w事業CD(18), If(w事業区分 = 22, w事業CD(27), If(w事業区分 = 23, w事業CD(36), If(w事業区分 = 24, w事業CD(45), If(w事業区分 = 25, w事業CD(54), " ")))))))).Trim) & "'" '事業区分
-                            ' A non-blank code must be at least six characters, or Substring
-                            ' throws and the whole run aborts. For example, "010203" splits into
-                            ' "01", "02" and "03".
-                            strSQL += ",J0002 = '" & QuoteSqlText((If(w事業区分CD.Trim <> "", w事業区分CD.Substring(0, 2).Trim, ""))) & "'" '事業区分
-                            strSQL += ",J0003 = '" & QuoteSqlText((If(w事業区分CD.Trim <> "", w事業区分CD.Substring(2, 2).Trim, ""))) & "'" '事業区分
-                            strSQL += ",J0004 = '" & QuoteSqlText((If(w事業区分CD.Trim <> "", w事業区分CD.Substring(4, 2).Trim, ""))) & "'" '事業区分
+                            ' A non-blank code shorter than six characters gives shorter or empty
+                            ' parts. For example, "010203" splits into "01", "02" and "03".
+                            strSQL += ",J0002 = '" & QuoteSqlText((If(w事業区分CD.Trim <> "", Mid(w事業区分CD, 1, 2).Trim, ""))) & "'" '事業区分
+                            strSQL += ",J0003 = '" & QuoteSqlText((If(w事業区分CD.Trim <> "", Mid(w事業区分CD, 3, 2).Trim, ""))) & "'" '事業区分
+                            strSQL += ",J0004 = '" & QuoteSqlText((If(w事業区分CD.Trim <> "", Mid(w事業区分CD, 5, 2).Trim, ""))) & "'" '事業区分
                             If w年月日.Trim <> "" And w事業区分CD.Trim <> "" Then
                                 strSQL += ",J0010 = '" & QuoteSqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & QuoteSqlText(w事業区分CD.Trim()) & "'")) & "'" '事業区分
                             Else
@@ -145,9 +144,9 @@ Partial Public Class FPDCLASSjH30
                                 strSQL += "," & div
                                 strSQL += ",'" & QuoteSqlText(w区分CHKKEY) & "'"
                                 strSQL += ", '" & QuoteSqlText((If(w事業区分 = 19, w事業CD(0), If(w事業区分 = 20, w事業CD(9), If(w事業区分 = 21, w事業CD(18), If(w事業区分 = 22, w事業CD(27), If(w事業区分 = 23, w事業CD(36), If(w事業区分 = 24, w事業CD(45), If(w事業区分 = 25, w事業CD(54), " ")))))))).Trim) & "'" '事業区分
-                                strSQL += ",'" & QuoteSqlText((If(w事業区分CD.Trim <> "", w事業区分CD.Substring(0, 2).Trim, ""))) & "'" '事業区分
-                                strSQL += ",'" & QuoteSqlText((If(w事業区分CD.Trim <> "", w事業区分CD.Substring(2, 2).Trim, ""))) & "'" '事業区分
-                                strSQL += ",'" & QuoteSqlText((If(w事業区分CD.Trim <> "", w事業区分CD.Substring(4, 2).Trim, ""))) & "'" '事業区分
+                                strSQL += ",'" & QuoteSqlText((If(w事業区分CD.Trim <> "", Mid(w事業区分CD, 1, 2).Trim, ""))) & "'" '事業区分
+                                strSQL += ",'" & QuoteSqlText((If(w事業区分CD.Trim <> "", Mid(w事業区分CD, 3, 2).Trim, ""))) & "'" '事業区分
+                                strSQL += ",'" & QuoteSqlText((If(w事業区分CD.Trim <> "", Mid(w事業区分CD, 5, 2).Trim, ""))) & "'" '事業区分
                                 If w年月日.Trim <> "" And w事業区分CD.Trim <> "" Then
                                     strSQL += ", '" & QuoteSqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & QuoteSqlText(w事業区分CD.Trim()) & "'")) & "'" '事業区分
                                 Else

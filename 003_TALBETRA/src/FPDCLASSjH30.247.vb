@@ -124,9 +124,9 @@ Partial Public Class FPDCLASSjH30
                             SQL = SQL + ",DIV = " & DIV
                             SQL = SQL + ",CHKKEY = '" & EscY08032F14Literal(WKCHKKEY) & "'"
                             SQL = SQL + ",J0001 = '" & EscY08032F14Literal(市町村番号.Trim) & "'"
-                            SQL = SQL + ",J0002 = '" & EscY08032F14Literal(If(市町村番号.Trim <> "", 市町村番号.Substring(0, 2).Trim, "")) & "'"
-                            SQL = SQL + ",J0003 = '" & EscY08032F14Literal(If(市町村番号.Trim <> "", 市町村番号.Substring(2, 2).Trim, "")) & "'"
-                            SQL = SQL + ",J0004 = '" & EscY08032F14Literal(If(市町村番号.Trim <> "", 市町村番号.Substring(4, 2).Trim, "")) & "'"
+                            SQL = SQL + ",J0002 = '" & EscY08032F14Literal(If(市町村番号.Trim <> "", Mid(市町村番号, 1, 2).Trim, "")) & "'"
+                            SQL = SQL + ",J0003 = '" & EscY08032F14Literal(If(市町村番号.Trim <> "", Mid(市町村番号, 3, 2).Trim, "")) & "'"
+                            SQL = SQL + ",J0004 = '" & EscY08032F14Literal(If(市町村番号.Trim <> "", Mid(市町村番号, 5, 2).Trim, "")) & "'"
                             If wksCD.Trim <> "" And 市町村番号.Trim <> "" Then
                                 SQL = SQL + ",J0010 = '" & EscY08032F14Literal(Refer("附表事業名", "中名称", "NENDO='" & wsk年度 & "' AND 区分=2 AND CD='" & EscY08032F14Literal(市町村番号.Trim) & "'")) & "'"
                             Else
@@ -227,9 +227,9 @@ Partial Public Class FPDCLASSjH30
                                 SQL = SQL + "," & DIV
                                 SQL = SQL + ",'" & EscY08032F14Literal(WKCHKKEY) & "'"
                                 SQL = SQL + ", '" & EscY08032F14Literal(市町村番号.Trim) & "'"
-                                SQL = SQL + ",'" & EscY08032F14Literal(If(市町村番号.Trim <> "", 市町村番号.Substring(0, 2).Trim, "")) & "'"
-                                SQL = SQL + ",'" & EscY08032F14Literal(If(市町村番号.Trim <> "", 市町村番号.Substring(2, 2).Trim, "")) & "'"
-                                SQL = SQL + ",'" & EscY08032F14Literal(If(市町村番号.Trim <> "", 市町村番号.Substring(4, 2).Trim, "")) & "'"
+                                SQL = SQL + ",'" & EscY08032F14Literal(If(市町村番号.Trim <> "", Mid(市町村番号, 1, 2).Trim, "")) & "'"
+                                SQL = SQL + ",'" & EscY08032F14Literal(If(市町村番号.Trim <> "", Mid(市町村番号, 3, 2).Trim, "")) & "'"
+                                SQL = SQL + ",'" & EscY08032F14Literal(If(市町村番号.Trim <> "", Mid(市町村番号, 5, 2).Trim, "")) & "'"
                                 If wksCD.Trim <> "" And 市町村番号.Trim <> "" Then
                                     SQL = SQL + ", '" & EscY08032F14Literal(Refer("附表事業名", "中名称", "NENDO='" & wsk年度 & "' AND 区分=2 AND CD='" & EscY08032F14Literal(市町村番号.Trim) & "'")) & "'"
 

@@ -79,9 +79,9 @@ Partial Public Class FPDCLASSjH30
                             sql_str &= ",CHKKEY = '" & EscSqlStr0804(cCHKKEY) & "'"
 
                             sql_str &= ",J0001 = '" & EscSqlStr0804(If(dDIV = 1, keties(0), If(dDIV = 2, keties(10), If(dDIV = 3, keties(20), If(dDIV = 4, keties(30), If(dDIV = 5, keties(40), If(dDIV = 6, keties(50), If(dDIV = 7, keties(60), " "))))))).Trim) & "'"
-                            sql_str &= ",J0002 = '" & EscSqlStr0804(If(dATAI.Trim <> "", dATAI.Substring(0, 2).Trim, "")) & "'"
-                            sql_str &= ",J0003 = '" & EscSqlStr0804(If(dATAI.Trim <> "", dATAI.Substring(2, 2).Trim, "")) & "'"
-                            sql_str &= ",J0004 = '" & EscSqlStr0804(If(dATAI.Trim <> "", dATAI.Substring(4, 2).Trim, "")) & "'"
+                            sql_str &= ",J0002 = '" & EscSqlStr0804(If(dATAI.Trim <> "", Mid(dATAI, 1, 2).Trim, "")) & "'"
+                            sql_str &= ",J0003 = '" & EscSqlStr0804(If(dATAI.Trim <> "", Mid(dATAI, 3, 2).Trim, "")) & "'"
+                            sql_str &= ",J0004 = '" & EscSqlStr0804(If(dATAI.Trim <> "", Mid(dATAI, 5, 2).Trim, "")) & "'"
                             If nendo.Trim <> "" And dATAI.Trim <> "" Then
                                 sql_str &= ",J0010 = '" & EscSqlStr0804(Refer("附表事業名", "中名称", "NENDO='" & dNendo & "' AND 区分=2 AND CD='" & EscSqlStr0804(dATAI.Trim) & "'")) & "'"
                             Else
@@ -139,9 +139,9 @@ Partial Public Class FPDCLASSjH30
                                 sql_str &= ",'" & EscSqlStr0804(cCHKKEY) & "'"
 
                                 sql_str &= ", '" & EscSqlStr0804(If(dDIV = 1, keties(0), If(dDIV = 2, keties(10), If(dDIV = 3, keties(20), If(dDIV = 4, keties(30), If(dDIV = 5, keties(40), If(dDIV = 6, keties(50), If(dDIV = 7, keties(60), " "))))))).Trim) & "'"
-                                sql_str &= ",'" & EscSqlStr0804(If(dATAI.Trim <> "", dATAI.Substring(0, 2).Trim, "")) & "'"
-                                sql_str &= ",'" & EscSqlStr0804(If(dATAI.Trim <> "", dATAI.Substring(2, 2).Trim, "")) & "'"
-                                sql_str &= ",'" & EscSqlStr0804(If(dATAI.Trim <> "", dATAI.Substring(4, 2).Trim, "")) & "'"
+                                sql_str &= ",'" & EscSqlStr0804(If(dATAI.Trim <> "", Mid(dATAI, 1, 2).Trim, "")) & "'"
+                                sql_str &= ",'" & EscSqlStr0804(If(dATAI.Trim <> "", Mid(dATAI, 3, 2).Trim, "")) & "'"
+                                sql_str &= ",'" & EscSqlStr0804(If(dATAI.Trim <> "", Mid(dATAI, 5, 2).Trim, "")) & "'"
                                 If nendo.Trim <> "" And dATAI.Trim <> "" Then
                                     sql_str &= ", '" & EscSqlStr0804(Refer("附表事業名", "中名称", "NENDO='" & dNendo & "' AND 区分=2 AND CD='" & EscSqlStr0804(dATAI.Trim) & "'")) & "'"
                                 Else

@@ -136,11 +136,11 @@ Partial Public Class FPDCLASSjH30
                             ' without trimming, so "010203" gives "01", "02" and "03", and a
                             ' leading space shifts every piece. The code field must not be
                             ' Nothing, because Trim is called on it.
-                            Dim wkKEY As String = If(wkKEY0.Trim <> "", wkKEY0.Substring(0, 2).Trim, "")
+                            Dim wkKEY As String = If(wkKEY0.Trim <> "", Mid(wkKEY0, 1, 2).Trim, "")
                             sql = sql & ",J0002 = '" & Replace(wkKEY, "'", "''") & "'"
-                            wkKEY = If(wkKEY0.Trim <> "", wkKEY0.Substring(2, 2).Trim, "")
+                            wkKEY = If(wkKEY0.Trim <> "", Mid(wkKEY0, 3, 2).Trim, "")
                             sql = sql & ",J0003 = '" & Replace(wkKEY, "'", "''") & "'"
-                            wkKEY = If(wkKEY0.Trim <> "", wkKEY0.Substring(4, 2).Trim, "")
+                            wkKEY = If(wkKEY0.Trim <> "", Mid(wkKEY0, 5, 2).Trim, "")
                             sql = sql & ",J0004 = '" & Replace(wkKEY, "'", "''") & "'"
                             ' wkNENDO is always eight digits here, so the name lookup is skipped
                             ' only when the code is blank. J0010 is then stored as an empty
@@ -274,11 +274,11 @@ Partial Public Class FPDCLASSjH30
                                              If(wkDIV = 15, wkDATA(50),
                                              If(wkDIV = 16, wkDATA(60), " "))))))).Trim, "'", "''") & "'"
 
-                                wkKEY = If(wkKEY0.Trim <> "", wkKEY0.Substring(0, 2).Trim, "")
+                                wkKEY = If(wkKEY0.Trim <> "", Mid(wkKEY0, 1, 2).Trim, "")
                                 sql = sql & ",'" & Replace(wkKEY, "'", "''") & "'"
-                                wkKEY = If(wkKEY0.Trim <> "", wkKEY0.Substring(2, 2).Trim, "")
+                                wkKEY = If(wkKEY0.Trim <> "", Mid(wkKEY0, 3, 2).Trim, "")
                                 sql = sql & ",'" & Replace(wkKEY, "'", "''") & "'"
-                                wkKEY = If(wkKEY0.Trim <> "", wkKEY0.Substring(4, 2).Trim, "")
+                                wkKEY = If(wkKEY0.Trim <> "", Mid(wkKEY0, 5, 2).Trim, "")
                                 sql = sql & ",'" & Replace(wkKEY, "'", "''") & "'"
                                 If wkNENDO.Trim <> "" And wkKEY0.Trim <> "" Then
                                     sql = sql & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wkYMD & "' AND 区分=2 AND CD='" & Replace(wkKEY0.Trim, "'", "''") & "'"), "'", "''") & "'"

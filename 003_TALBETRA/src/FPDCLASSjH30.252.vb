@@ -71,9 +71,9 @@ Partial Public Class FPDCLASSjH30
                             s += ",DIV = " & DIV
                             s += ",CHKKEY = '" + gCHKKEY.Replace("'", "''") + "'"
                             s += ",J0001 = '" + If(DIV = 19, J0001(0), If(DIV = 20, J0001(9), If(DIV = 21, J0001(18), If(DIV = 22, J0001(27), If(DIV = 23, J0001(36), If(DIV = 24, J0001(45), If(DIV = 25, J0001(54), " "))))))).Trim.Replace("'", "''") + "'"
-                            s += ",J0002 = '" + If(HSNM.Trim <> "", HSNM.Substring(0, 2).Trim, "").Replace("'", "''") + "'"
-                            s += ",J0003 = '" + If(HSNM.Trim <> "", HSNM.Substring(2, 2).Trim, "").Replace("'", "''") + "'"
-                            s += ",J0004 = '" + If(HSNM.Trim <> "", HSNM.Substring(4, 2).Trim, "").Replace("'", "''") + "'"
+                            s += ",J0002 = '" + If(HSNM.Trim <> "", Mid(HSNM, 1, 2).Trim, "").Replace("'", "''") + "'"
+                            s += ",J0003 = '" + If(HSNM.Trim <> "", Mid(HSNM, 3, 2).Trim, "").Replace("'", "''") + "'"
+                            s += ",J0004 = '" + If(HSNM.Trim <> "", Mid(HSNM, 5, 2).Trim, "").Replace("'", "''") + "'"
                             If yymm.Trim <> "" And HSNM.Trim <> "" Then
                                 ' J0010 takes 中名称 from 附表事業名 for this year with 区分=2 and CD equal
                                 ' to HSNM. A blank HSNM leaves J0010 empty.
@@ -135,9 +135,9 @@ Partial Public Class FPDCLASSjH30
                                 s += "," & DIV
                                 s += ",'" & gCHKKEY.Replace("'", "''") & "'"
                                 s += ", '" + If(DIV = 19, J0001(0), If(DIV = 20, J0001(9), If(DIV = 21, J0001(18), If(DIV = 22, J0001(27), If(DIV = 23, J0001(36), If(DIV = 24, J0001(45), If(DIV = 25, J0001(54), " "))))))).Trim.Replace("'", "''") + "'"
-                                s += ",'" & If(HSNM.Trim <> "", HSNM.Substring(0, 2).Trim, "").Replace("'", "''") & "'"
-                                s += ",'" & If(HSNM.Trim <> "", HSNM.Substring(2, 2).Trim, "").Replace("'", "''") & "'"
-                                s += ",'" & If(HSNM.Trim <> "", HSNM.Substring(4, 2).Trim, "").Replace("'", "''") & "'"
+                                s += ",'" & If(HSNM.Trim <> "", Mid(HSNM, 1, 2).Trim, "").Replace("'", "''") & "'"
+                                s += ",'" & If(HSNM.Trim <> "", Mid(HSNM, 3, 2).Trim, "").Replace("'", "''") & "'"
+                                s += ",'" & If(HSNM.Trim <> "", Mid(HSNM, 5, 2).Trim, "").Replace("'", "''") & "'"
                                 If yymm.Trim <> "" And HSNM.Trim <> "" Then
                                     s += ", '" + Replace(Refer("附表事業名", "中名称", "NENDO='" & gNENDO & "' AND 区分=2 AND CD='" & HSNM.Trim.Replace("'", "''") & "'"), "'", "''") + "'"
                                 Else

@@ -83,12 +83,11 @@ Partial Public Class FPDCLASSjH30
                             sql = sql & ",DIV = " & wrDIV
                             sql = sql & ",CHKKEY = '" & wrKEY.Replace("'", "''") & "'"
                             sql = sql & ",J0001 = '" & (If(wrDIV = 28, kInputArr(0), If(wrDIV = 29, kInputArr(9), If(wrDIV = 30, kInputArr(18), If(wrDIV = 31, kInputArr(27), If(wrDIV = 32, kInputArr(36), If(wrDIV = 33, kInputArr(45), If(wrDIV = 34, kInputArr(54), " ")))))))).Trim.Replace("'", "''") & "'"
-                            ' A non-blank code is split into three two-character parts, so it must
-                            ' be at least six characters long. A shorter code makes Substring
-                            ' throw, and the Catch then stops the whole import.
-                            sql = sql & ",J0002 = '" & If(wrField_DIV.Trim <> "", wrField_DIV.Substring(0, 2).Trim.Replace("'", "''"), "") & "'"
-                            sql = sql & ",J0003 = '" & If(wrField_DIV.Trim <> "", wrField_DIV.Substring(2, 2).Trim.Replace("'", "''"), "") & "'"
-                            sql = sql & ",J0004 = '" & If(wrField_DIV.Trim <> "", wrField_DIV.Substring(4, 2).Trim.Replace("'", "''"), "") & "'"
+                            ' A non-blank code is split into three two-character parts. A shorter
+                            ' code gives shorter or empty parts.
+                            sql = sql & ",J0002 = '" & If(wrField_DIV.Trim <> "", Mid(wrField_DIV, 1, 2).Trim.Replace("'", "''"), "") & "'"
+                            sql = sql & ",J0003 = '" & If(wrField_DIV.Trim <> "", Mid(wrField_DIV, 3, 2).Trim.Replace("'", "''"), "") & "'"
+                            sql = sql & ",J0004 = '" & If(wrField_DIV.Trim <> "", Mid(wrField_DIV, 5, 2).Trim.Replace("'", "''"), "") & "'"
                             If wrYear.Trim <> "" And wrField_DIV.Trim <> "" Then
                                 ' Appending "" turns a missing name into an empty string, so a
                                 ' code with no entry for that year gives an empty J0010.
@@ -151,9 +150,9 @@ Partial Public Class FPDCLASSjH30
                                 sql = sql & "," & wrDIV
                                 sql = sql & ",'" & wrKEY.Replace("'", "''") & "'"
                                 sql = sql & ", '" & (If(wrDIV = 28, kInputArr(0), If(wrDIV = 29, kInputArr(9), If(wrDIV = 30, kInputArr(18), If(wrDIV = 31, kInputArr(27), If(wrDIV = 32, kInputArr(36), If(wrDIV = 33, kInputArr(45), If(wrDIV = 34, kInputArr(54), " ")))))))).Trim.Replace("'", "''") & "'"
-                                sql = sql & ",'" & If(wrField_DIV.Trim <> "", wrField_DIV.Substring(0, 2).Trim.Replace("'", "''"), "") & "'"
-                                sql = sql & ",'" & If(wrField_DIV.Trim <> "", wrField_DIV.Substring(2, 2).Trim.Replace("'", "''"), "") & "'"
-                                sql = sql & ",'" & If(wrField_DIV.Trim <> "", wrField_DIV.Substring(4, 2).Trim.Replace("'", "''"), "") & "'"
+                                sql = sql & ",'" & If(wrField_DIV.Trim <> "", Mid(wrField_DIV, 1, 2).Trim.Replace("'", "''"), "") & "'"
+                                sql = sql & ",'" & If(wrField_DIV.Trim <> "", Mid(wrField_DIV, 3, 2).Trim.Replace("'", "''"), "") & "'"
+                                sql = sql & ",'" & If(wrField_DIV.Trim <> "", Mid(wrField_DIV, 5, 2).Trim.Replace("'", "''"), "") & "'"
                                 If wrYear.Trim <> "" And wrField_DIV.Trim <> "" Then
                                     sql = sql & ", '" & (Refer("附表事業名", "中名称", "NENDO='" & wrNENDO & "' AND 区分=2 AND CD='" & wrField_DIV.Trim.Replace("'", "''") & "'") & "").Replace("'", "''") & "'"
                                 Else

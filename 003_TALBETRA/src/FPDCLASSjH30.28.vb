@@ -119,13 +119,13 @@ Partial Public Class FPDCLASSjH30
                         '-- 第２号被保険者数計
                         SQL += ",J1031 = " & Val(JISYFDW2(24, wRenban))
                         '-- 開始月
-                        SQL += ",J100101 = '" & JISYFDW2(25, wRenban) & "'"
-                        SQL += ",J100201 = '" & If(J100101.Trim <> "", J100101.Substring(0, 2), "") & "'"
-                        SQL += ",J100301 = '" & If(J100101.Trim <> "", J100101.Substring(2, 2), "") & "'"
-                        SQL += ",J100401 = '" & If(J100101.Trim <> "", J100101.Substring(4, 2), "") & "'"
+                        SQL += ",J100101 = '" & Replace(JISYFDW2(25, wRenban), "'", "''") & "'"
+                        SQL += ",J100201 = '" & If(J100101.Trim <> "", Mid(J100101, 1, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J100301 = '" & If(J100101.Trim <> "", Mid(J100101, 3, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J100401 = '" & If(J100101.Trim <> "", Mid(J100101, 5, 2).Replace("'", "''"), "") & "'"
                         '-- 介護保険事業名
                         If wNendoW.Trim <> "" And J100101.Trim <> "" Then
-                            SQL += ",J104001 = '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100101.Trim & "'") & "'"
+                            SQL += ",J104001 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100101.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             SQL += ",J104001 = ''"
                         End If
@@ -142,13 +142,13 @@ Partial Public Class FPDCLASSjH30
                         '-- 5段階の対象者数 第３段階
                         SQL += ",J104801 = " & Val(JISYFDW2(31, wRenban))
                         '-- 開始月
-                        SQL += ",J100102 = '" & JISYFDW2(32, wRenban) & "'"
-                        SQL += ",J100202 = '" & If(J100102.Trim <> "", J100102.Substring(0, 2), "") & "'"
-                        SQL += ",J100302 = '" & If(J100102.Trim <> "", J100102.Substring(2, 2), "") & "'"
-                        SQL += ",J100402 = '" & If(J100102.Trim <> "", J100102.Substring(4, 2), "") & "'"
+                        SQL += ",J100102 = '" & Replace(JISYFDW2(32, wRenban), "'", "''") & "'"
+                        SQL += ",J100202 = '" & If(J100102.Trim <> "", Mid(J100102, 1, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J100302 = '" & If(J100102.Trim <> "", Mid(J100102, 3, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J100402 = '" & If(J100102.Trim <> "", Mid(J100102, 5, 2).Replace("'", "''"), "") & "'"
                         '-- 介護保険事業名
                         If wNendoW.Trim <> "" And J100102.Trim <> "" Then
-                            SQL += ",J104002 = '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100102.Trim & "'") & "'"
+                            SQL += ",J104002 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100102.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             SQL += ",J104002 = ''"
                         End If
@@ -165,13 +165,13 @@ Partial Public Class FPDCLASSjH30
                         '-- 5段階の対象者数 第３段階
                         SQL += ",J104802 = " & Val(JISYFDW2(38, wRenban))
                         '-- 開始月
-                        SQL += ",J100103 = '" & JISYFDW2(39, wRenban) & "'"
-                        SQL += ",J100203 = '" & If(J100103.Trim <> "", J100103.Substring(0, 2), "") & "'"
-                        SQL += ",J100303 = '" & If(J100103.Trim <> "", J100103.Substring(2, 2), "") & "'"
-                        SQL += ",J100403 = '" & If(J100103.Trim <> "", J100103.Substring(4, 2), "") & "'"
+                        SQL += ",J100103 = '" & Replace(JISYFDW2(39, wRenban), "'", "''") & "'"
+                        SQL += ",J100203 = '" & If(J100103.Trim <> "", Mid(J100103, 1, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J100303 = '" & If(J100103.Trim <> "", Mid(J100103, 3, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J100403 = '" & If(J100103.Trim <> "", Mid(J100103, 5, 2).Replace("'", "''"), "") & "'"
                         '-- 介護保険事業名
                         If wNendoW.Trim <> "" And J100103.Trim <> "" Then
-                            SQL += ",J104003 = '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100103.Trim & "'") & "'"
+                            SQL += ",J104003 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100103.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             SQL += ",J104003 = ''"
                         End If
@@ -188,13 +188,13 @@ Partial Public Class FPDCLASSjH30
                         '-- 5段階の対象者数 第３段階
                         SQL += ",J104803 = " & Val(JISYFDW2(45, wRenban))
                         '-- 開始月
-                        SQL += ",J100104 = '" & JISYFDW2(46, wRenban) & "'"
-                        SQL += ",J100204 = '" & If(J100104.Trim <> "", J100104.Substring(0, 2), "") & "'"
-                        SQL += ",J100304 = '" & If(J100104.Trim <> "", J100104.Substring(2, 2), "") & "'"
-                        SQL += ",J100404 = '" & If(J100104.Trim <> "", J100104.Substring(4, 2), "") & "'"
+                        SQL += ",J100104 = '" & Replace(JISYFDW2(46, wRenban), "'", "''") & "'"
+                        SQL += ",J100204 = '" & If(J100104.Trim <> "", Mid(J100104, 1, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J100304 = '" & If(J100104.Trim <> "", Mid(J100104, 3, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J100404 = '" & If(J100104.Trim <> "", Mid(J100104, 5, 2).Replace("'", "''"), "") & "'"
                         '-- 介護保険事業名
                         If wNendoW.Trim <> "" And J100104.Trim <> "" Then
-                            SQL += ",J104004 = '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100104.Trim & "'") & "'"
+                            SQL += ",J104004 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100104.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             SQL += ",J104004 = ''"
                         End If
@@ -211,13 +211,13 @@ Partial Public Class FPDCLASSjH30
                         '-- 5段階の対象者数 第３段階
                         SQL += ",J104804 = " & Val(JISYFDW2(52, wRenban))
                         '-- 開始月
-                        SQL += ",J100105 = '" & JISYFDW2(53, wRenban) & "'"
-                        SQL += ",J100205 = '" & If(J100105.Trim <> "", J100105.Substring(0, 2), "") & "'"
-                        SQL += ",J100305 = '" & If(J100105.Trim <> "", J100105.Substring(2, 2), "") & "'"
-                        SQL += ",J100405 = '" & If(J100105.Trim <> "", J100105.Substring(4, 2), "") & "'"
+                        SQL += ",J100105 = '" & Replace(JISYFDW2(53, wRenban), "'", "''") & "'"
+                        SQL += ",J100205 = '" & If(J100105.Trim <> "", Mid(J100105, 1, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J100305 = '" & If(J100105.Trim <> "", Mid(J100105, 3, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J100405 = '" & If(J100105.Trim <> "", Mid(J100105, 5, 2).Replace("'", "''"), "") & "'"
                         '-- 介護保険事業名
                         If wNendoW.Trim <> "" And J100105.Trim <> "" Then
-                            SQL += ",J104005 = '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100105.Trim & "'") & "'"
+                            SQL += ",J104005 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100105.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             SQL += ",J104005 = ''"
                         End If
@@ -234,13 +234,13 @@ Partial Public Class FPDCLASSjH30
                         '-- 5段階の対象者数 第３段階
                         SQL += ",J104805 = " & Val(JISYFDW2(59, wRenban))
                         '-- 開始月
-                        SQL += ",J100106 = '" & JISYFDW2(60, wRenban) & "'"
-                        SQL += ",J100206 = '" & If(J100106.Trim <> "", J100106.Substring(0, 2), "") & "'"
-                        SQL += ",J100306 = '" & If(J100106.Trim <> "", J100106.Substring(2, 2), "") & "'"
-                        SQL += ",J100406 = '" & If(J100106.Trim <> "", J100106.Substring(4, 2), "") & "'"
+                        SQL += ",J100106 = '" & Replace(JISYFDW2(60, wRenban), "'", "''") & "'"
+                        SQL += ",J100206 = '" & If(J100106.Trim <> "", Mid(J100106, 1, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J100306 = '" & If(J100106.Trim <> "", Mid(J100106, 3, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J100406 = '" & If(J100106.Trim <> "", Mid(J100106, 5, 2).Replace("'", "''"), "") & "'"
                         '-- 介護保険事業名
                         If wNendoW.Trim <> "" And J100106.Trim <> "" Then
-                            SQL += ",J104006 = '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100106.Trim & "'") & "'"
+                            SQL += ",J104006 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100106.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             SQL += ",J104006 = ''"
                         End If
@@ -257,13 +257,13 @@ Partial Public Class FPDCLASSjH30
                         '-- 5段階の対象者数 第３段階
                         SQL += ",J104806 = " & Val(JISYFDW2(66, wRenban))
                         '-- 開始月
-                        SQL += ",J100107 = '" & JISYFDW2(67, wRenban) & "'"
-                        SQL += ",J100207 = '" & If(J100107.Trim <> "", J100107.Substring(0, 2), "") & "'"
-                        SQL += ",J100307 = '" & If(J100107.Trim <> "", J100107.Substring(2, 2), "") & "'"
-                        SQL += ",J100407 = '" & If(J100107.Trim <> "", J100107.Substring(4, 2), "") & "'"
+                        SQL += ",J100107 = '" & Replace(JISYFDW2(67, wRenban), "'", "''") & "'"
+                        SQL += ",J100207 = '" & If(J100107.Trim <> "", Mid(J100107, 1, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J100307 = '" & If(J100107.Trim <> "", Mid(J100107, 3, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J100407 = '" & If(J100107.Trim <> "", Mid(J100107, 5, 2).Replace("'", "''"), "") & "'"
                         '-- 介護保険事業名
                         If wNendoW.Trim <> "" And J100107.Trim <> "" Then
-                            SQL += ",J104007 = '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100107.Trim & "'") & "'"
+                            SQL += ",J104007 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100107.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             SQL += ",J104007 = ''"
                         End If
@@ -280,13 +280,13 @@ Partial Public Class FPDCLASSjH30
                         '-- 5段階の対象者数 第３段階
                         SQL += ",J104807 = " & Val(JISYFDW2(73, wRenban))
                         '-- 開始月
-                        SQL += ",J100108 = '" & JISYFDW2(74, wRenban) & "'"
-                        SQL += ",J100208 = '" & If(J100108.Trim <> "", J100108.Substring(0, 2), "") & "'"
-                        SQL += ",J100308 = '" & If(J100108.Trim <> "", J100108.Substring(2, 2), "") & "'"
-                        SQL += ",J100408 = '" & If(J100108.Trim <> "", J100108.Substring(4, 2), "") & "'"
+                        SQL += ",J100108 = '" & Replace(JISYFDW2(74, wRenban), "'", "''") & "'"
+                        SQL += ",J100208 = '" & If(J100108.Trim <> "", Mid(J100108, 1, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J100308 = '" & If(J100108.Trim <> "", Mid(J100108, 3, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J100408 = '" & If(J100108.Trim <> "", Mid(J100108, 5, 2).Replace("'", "''"), "") & "'"
                         '-- 介護保険事業名
                         If wNendoW.Trim <> "" And J100108.Trim <> "" Then
-                            SQL += ",J104008 = '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100108.Trim & "'") & "'"
+                            SQL += ",J104008 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100108.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             SQL += ",J104008 = ''"
                         End If
@@ -303,13 +303,13 @@ Partial Public Class FPDCLASSjH30
                         '-- 5段階の対象者数 第３段階
                         SQL += ",J104808 = " & Val(JISYFDW2(80, wRenban))
                         '-- 開始月
-                        SQL += ",J100109 = '" & JISYFDW2(81, wRenban) & "'"
-                        SQL += ",J100209 = '" & If(J100109.Trim <> "", J100109.Substring(0, 2), "") & "'"
-                        SQL += ",J100309 = '" & If(J100109.Trim <> "", J100109.Substring(2, 2), "") & "'"
-                        SQL += ",J100409 = '" & If(J100109.Trim <> "", J100109.Substring(4, 2), "") & "'"
+                        SQL += ",J100109 = '" & Replace(JISYFDW2(81, wRenban), "'", "''") & "'"
+                        SQL += ",J100209 = '" & If(J100109.Trim <> "", Mid(J100109, 1, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J100309 = '" & If(J100109.Trim <> "", Mid(J100109, 3, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J100409 = '" & If(J100109.Trim <> "", Mid(J100109, 5, 2).Replace("'", "''"), "") & "'"
                         '-- 介護保険事業名
                         If wNendoW.Trim <> "" And J100109.Trim <> "" Then
-                            SQL += ",J104009 = '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100109.Trim & "'") & "'"
+                            SQL += ",J104009 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100109.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             SQL += ",J104009 = ''"
                         End If
@@ -329,13 +329,13 @@ Partial Public Class FPDCLASSjH30
                         '+++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
                         '-- Y06001_02データ（ALL）
                         '-- 開始月
-                        SQL += ",J100110 = '" & wJ2011(0) & "'"
-                        SQL += ",J100210 = '" & If(J100110.Trim <> "", J100110.Substring(0, 2), "") & "'"
-                        SQL += ",J100310 = '" & If(J100110.Trim <> "", J100110.Substring(2, 2), "") & "'"
-                        SQL += ",J100410 = '" & If(J100110.Trim <> "", J100110.Substring(4, 2), "") & "'"
+                        SQL += ",J100110 = '" & Replace(wJ2011(0), "'", "''") & "'"
+                        SQL += ",J100210 = '" & If(J100110.Trim <> "", Mid(J100110, 1, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J100310 = '" & If(J100110.Trim <> "", Mid(J100110, 3, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J100410 = '" & If(J100110.Trim <> "", Mid(J100110, 5, 2).Replace("'", "''"), "") & "'"
                         '-- 介護保険事業名
                         If wNendoW.Trim <> "" And J100110.Trim <> "" Then
-                            SQL += ",J104010 = '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100110.Trim & "'") & "'"
+                            SQL += ",J104010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100110.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             SQL += ",J104010 = ''"
                         End If
@@ -352,13 +352,13 @@ Partial Public Class FPDCLASSjH30
                         '-- 5段階の対象者数 第３段階
                         SQL += ",J104810 = " & Val(wJ2011(6))
                         '-- 開始月
-                        SQL += ",J100111 = '" & wJ2011(7) & "'"
-                        SQL += ",J100211 = '" & If(J100111.Trim <> "", J100111.Substring(0, 2), "") & "'"
-                        SQL += ",J100311 = '" & If(J100111.Trim <> "", J100111.Substring(2, 2), "") & "'"
-                        SQL += ",J100411 = '" & If(J100111.Trim <> "", J100111.Substring(4, 2), "") & "'"
+                        SQL += ",J100111 = '" & Replace(wJ2011(7), "'", "''") & "'"
+                        SQL += ",J100211 = '" & If(J100111.Trim <> "", Mid(J100111, 1, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J100311 = '" & If(J100111.Trim <> "", Mid(J100111, 3, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J100411 = '" & If(J100111.Trim <> "", Mid(J100111, 5, 2).Replace("'", "''"), "") & "'"
                         '-- 介護保険事業名
                         If wNendoW.Trim <> "" And J100111.Trim <> "" Then
-                            SQL += ",J104011 = '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100111.Trim & "'") & "'"
+                            SQL += ",J104011 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100111.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             SQL += ",J104011 = ''"
                         End If
@@ -375,13 +375,13 @@ Partial Public Class FPDCLASSjH30
                         '-- 5段階の対象者数 第３段階
                         SQL += ",J104811 = " & Val(wJ2011(13))
                         '-- 開始月
-                        SQL += ",J100112 = '" & wJ2011(14) & "'"
-                        SQL += ",J100212 = '" & If(J100112.Trim <> "", J100112.Substring(0, 2), "") & "'"
-                        SQL += ",J100312 = '" & If(J100112.Trim <> "", J100112.Substring(2, 2), "") & "'"
-                        SQL += ",J100412 = '" & If(J100112.Trim <> "", J100112.Substring(4, 2), "") & "'"
+                        SQL += ",J100112 = '" & Replace(wJ2011(14), "'", "''") & "'"
+                        SQL += ",J100212 = '" & If(J100112.Trim <> "", Mid(J100112, 1, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J100312 = '" & If(J100112.Trim <> "", Mid(J100112, 3, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J100412 = '" & If(J100112.Trim <> "", Mid(J100112, 5, 2).Replace("'", "''"), "") & "'"
                         '-- 介護保険事業名
                         If wNendoW.Trim <> "" And J100112.Trim <> "" Then
-                            SQL += ",J104012 = '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100112.Trim & "'") & "'"
+                            SQL += ",J104012 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100112.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             SQL += ",J104012 = ''"
                         End If
@@ -398,13 +398,13 @@ Partial Public Class FPDCLASSjH30
                         '-- 5段階の対象者数 第３段階
                         SQL += ",J104812 = " & Val(wJ2011(20))
                         '-- 開始月
-                        SQL += ",J100113 = '" & wJ2011(21) & "'"
-                        SQL += ",J100213 = '" & If(J100113.Trim <> "", J100113.Substring(0, 2), "") & "'"
-                        SQL += ",J100313 = '" & If(J100113.Trim <> "", J100113.Substring(2, 2), "") & "'"
-                        SQL += ",J100413 = '" & If(J100113.Trim <> "", J100113.Substring(4, 2), "") & "'"
+                        SQL += ",J100113 = '" & Replace(wJ2011(21), "'", "''") & "'"
+                        SQL += ",J100213 = '" & If(J100113.Trim <> "", Mid(J100113, 1, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J100313 = '" & If(J100113.Trim <> "", Mid(J100113, 3, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J100413 = '" & If(J100113.Trim <> "", Mid(J100113, 5, 2).Replace("'", "''"), "") & "'"
                         '-- 介護保険事業名
                         If wNendoW.Trim <> "" And J100113.Trim <> "" Then
-                            SQL += ",J104013 = '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100113.Trim & "'") & "'"
+                            SQL += ",J104013 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100113.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             SQL += ",J104013 = ''"
                         End If
@@ -421,13 +421,13 @@ Partial Public Class FPDCLASSjH30
                         '-- 5段階の対象者数 第３段階
                         SQL += ",J104813 = " & Val(wJ2011(27))
                         '-- 開始月
-                        SQL += ",J100114 = '" & wJ2011(28) & "'"
-                        SQL += ",J100214 = '" & If(J100114.Trim <> "", J100114.Substring(0, 2), "") & "'"
-                        SQL += ",J100314 = '" & If(J100114.Trim <> "", J100114.Substring(2, 2), "") & "'"
-                        SQL += ",J100414 = '" & If(J100114.Trim <> "", J100114.Substring(4, 2), "") & "'"
+                        SQL += ",J100114 = '" & Replace(wJ2011(28), "'", "''") & "'"
+                        SQL += ",J100214 = '" & If(J100114.Trim <> "", Mid(J100114, 1, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J100314 = '" & If(J100114.Trim <> "", Mid(J100114, 3, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J100414 = '" & If(J100114.Trim <> "", Mid(J100114, 5, 2).Replace("'", "''"), "") & "'"
                         '-- 介護保険事業名
                         If wNendoW.Trim <> "" And J100114.Trim <> "" Then
-                            SQL += ",J104014 = '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100114.Trim & "'") & "'"
+                            SQL += ",J104014 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100114.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             SQL += ",J104014 = ''"
                         End If
@@ -444,13 +444,13 @@ Partial Public Class FPDCLASSjH30
                         '-- 5段階の対象者数 第３段階
                         SQL += ",J104814 = " & Val(wJ2011(34))
                         '-- 開始月
-                        SQL += ",J100115 = '" & wJ2011(35) & "'"
-                        SQL += ",J100215 = '" & If(J100115.Trim <> "", J100115.Substring(0, 2), "") & "'"
-                        SQL += ",J100315 = '" & If(J100115.Trim <> "", J100115.Substring(2, 2), "") & "'"
-                        SQL += ",J100415 = '" & If(J100115.Trim <> "", J100115.Substring(4, 2), "") & "'"
+                        SQL += ",J100115 = '" & Replace(wJ2011(35), "'", "''") & "'"
+                        SQL += ",J100215 = '" & If(J100115.Trim <> "", Mid(J100115, 1, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J100315 = '" & If(J100115.Trim <> "", Mid(J100115, 3, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J100415 = '" & If(J100115.Trim <> "", Mid(J100115, 5, 2).Replace("'", "''"), "") & "'"
                         '-- 介護保険事業名
                         If wNendoW.Trim <> "" And J100115.Trim <> "" Then
-                            SQL += ",J104015 = '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100115.Trim & "'") & "'"
+                            SQL += ",J104015 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100115.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             SQL += ",J104015 = ''"
                         End If
@@ -486,13 +486,13 @@ Partial Public Class FPDCLASSjH30
                         '-- 所得額
                         SQL += ",J2031 = " & Val(wJ2012(1))
                         '-- 開始月
-                        SQL += ",J200101 = '" & wJ2012(2) & "'"
-                        SQL += ",J200201 = '" & If(J200101.Trim <> "", J200101.Substring(0, 2), "") & "'"
-                        SQL += ",J200301 = '" & If(J200101.Trim <> "", J200101.Substring(2, 2), "") & "'"
-                        SQL += ",J200401 = '" & If(J200101.Trim <> "", J200101.Substring(4, 2), "") & "'"
+                        SQL += ",J200101 = '" & Replace(wJ2012(2), "'", "''") & "'"
+                        SQL += ",J200201 = '" & If(J200101.Trim <> "", Mid(J200101, 1, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J200301 = '" & If(J200101.Trim <> "", Mid(J200101, 3, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J200401 = '" & If(J200101.Trim <> "", Mid(J200101, 5, 2).Replace("'", "''"), "") & "'"
                         '-- 介護保険事業名
                         If wNendoW.Trim <> "" And J200101.Trim <> "" Then
-                            SQL += ",J204001 = '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200101.Trim & "'") & "'"
+                            SQL += ",J204001 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200101.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             SQL += ",J204001 = ''"
                         End If
@@ -509,13 +509,13 @@ Partial Public Class FPDCLASSjH30
                         '-- 5段階の対象者数 第３段階
                         SQL += ",J204801 = " & Val(wJ2012(8))
                         '-- 開始月
-                        SQL += ",J200102 = '" & wJ2012(9) & "'"
-                        SQL += ",J200202 = '" & If(J200102.Trim <> "", J200102.Substring(0, 2), "") & "'"
-                        SQL += ",J200302 = '" & If(J200102.Trim <> "", J200102.Substring(2, 2), "") & "'"
-                        SQL += ",J200402 = '" & If(J200102.Trim <> "", J200102.Substring(4, 2), "") & "'"
+                        SQL += ",J200102 = '" & Replace(wJ2012(9), "'", "''") & "'"
+                        SQL += ",J200202 = '" & If(J200102.Trim <> "", Mid(J200102, 1, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J200302 = '" & If(J200102.Trim <> "", Mid(J200102, 3, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J200402 = '" & If(J200102.Trim <> "", Mid(J200102, 5, 2).Replace("'", "''"), "") & "'"
                         '-- 介護保険事業名
                         If wNendoW.Trim <> "" And J200102.Trim <> "" Then
-                            SQL += ",J204002 = '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200102.Trim & "'") & "'"
+                            SQL += ",J204002 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200102.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             SQL += ",J204002 = ''"
                         End If
@@ -532,13 +532,13 @@ Partial Public Class FPDCLASSjH30
                         '-- 5段階の対象者数 第３段階
                         SQL += ",J204802 = " & Val(wJ2012(15))
                         '-- 開始月
-                        SQL += ",J200103 = '" & wJ2012(16) & "'"
-                        SQL += ",J200203 = '" & If(J200103.Trim <> "", J200103.Substring(0, 2), "") & "'"
-                        SQL += ",J200303 = '" & If(J200103.Trim <> "", J200103.Substring(2, 2), "") & "'"
-                        SQL += ",J200403 = '" & If(J200103.Trim <> "", J200103.Substring(4, 2), "") & "'"
+                        SQL += ",J200103 = '" & Replace(wJ2012(16), "'", "''") & "'"
+                        SQL += ",J200203 = '" & If(J200103.Trim <> "", Mid(J200103, 1, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J200303 = '" & If(J200103.Trim <> "", Mid(J200103, 3, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J200403 = '" & If(J200103.Trim <> "", Mid(J200103, 5, 2).Replace("'", "''"), "") & "'"
                         '-- 介護保険事業名
                         If wNendoW.Trim <> "" And J200103.Trim <> "" Then
-                            SQL += ",J204003 = '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200103.Trim & "'") & "'"
+                            SQL += ",J204003 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200103.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             SQL += ",J204003 = ''"
                         End If
@@ -555,13 +555,13 @@ Partial Public Class FPDCLASSjH30
                         '-- 5段階の対象者数 第３段階
                         SQL += ",J204803 = " & Val(wJ2012(22))
                         '-- 開始月
-                        SQL += ",J200104 = '" & wJ2012(23) & "'"
-                        SQL += ",J200204 = '" & If(J200104.Trim <> "", J200104.Substring(0, 2), "") & "'"
-                        SQL += ",J200304 = '" & If(J200104.Trim <> "", J200104.Substring(2, 2), "") & "'"
-                        SQL += ",J200404 = '" & If(J200104.Trim <> "", J200104.Substring(4, 2), "") & "'"
+                        SQL += ",J200104 = '" & Replace(wJ2012(23), "'", "''") & "'"
+                        SQL += ",J200204 = '" & If(J200104.Trim <> "", Mid(J200104, 1, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J200304 = '" & If(J200104.Trim <> "", Mid(J200104, 3, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J200404 = '" & If(J200104.Trim <> "", Mid(J200104, 5, 2).Replace("'", "''"), "") & "'"
                         '-- 介護保険事業名
                         If wNendoW.Trim <> "" And J200104.Trim <> "" Then
-                            SQL += ",J204004 = '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200104.Trim & "'") & "'"
+                            SQL += ",J204004 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200104.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             SQL += ",J204004 = ''"
                         End If
@@ -578,13 +578,13 @@ Partial Public Class FPDCLASSjH30
                         '-- 5段階の対象者数 第３段階
                         SQL += ",J204804 = " & Val(wJ2012(29))
                         '-- 開始月
-                        SQL += ",J200105 = '" & wJ2012(30) & "'"
-                        SQL += ",J200205 = '" & If(J200105.Trim <> "", J200105.Substring(0, 2), "") & "'"
-                        SQL += ",J200305 = '" & If(J200105.Trim <> "", J200105.Substring(2, 2), "") & "'"
-                        SQL += ",J200405 = '" & If(J200105.Trim <> "", J200105.Substring(4, 2), "") & "'"
+                        SQL += ",J200105 = '" & Replace(wJ2012(30), "'", "''") & "'"
+                        SQL += ",J200205 = '" & If(J200105.Trim <> "", Mid(J200105, 1, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J200305 = '" & If(J200105.Trim <> "", Mid(J200105, 3, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J200405 = '" & If(J200105.Trim <> "", Mid(J200105, 5, 2).Replace("'", "''"), "") & "'"
                         '-- 介護保険事業名
                         If wNendoW.Trim <> "" And J200105.Trim <> "" Then
-                            SQL += ",J204005 = '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200105.Trim & "'") & "'"
+                            SQL += ",J204005 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200105.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             SQL += ",J204005 = ''"
                         End If
@@ -601,13 +601,13 @@ Partial Public Class FPDCLASSjH30
                         '-- 5段階の対象者数 第３段階
                         SQL += ",J204805 = " & Val(wJ2012(36))
                         '-- 開始月
-                        SQL += ",J200106 = '" & wJ2012(37) & "'"
-                        SQL += ",J200206 = '" & If(J200106.Trim <> "", J200106.Substring(0, 2), "") & "'"
-                        SQL += ",J200306 = '" & If(J200106.Trim <> "", J200106.Substring(2, 2), "") & "'"
-                        SQL += ",J200406 = '" & If(J200106.Trim <> "", J200106.Substring(4, 2), "") & "'"
+                        SQL += ",J200106 = '" & Replace(wJ2012(37), "'", "''") & "'"
+                        SQL += ",J200206 = '" & If(J200106.Trim <> "", Mid(J200106, 1, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J200306 = '" & If(J200106.Trim <> "", Mid(J200106, 3, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J200406 = '" & If(J200106.Trim <> "", Mid(J200106, 5, 2).Replace("'", "''"), "") & "'"
                         '-- 介護保険事業名
                         If wNendoW.Trim <> "" And J200106.Trim <> "" Then
-                            SQL += ",J204006 = '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200106.Trim & "'") & "'"
+                            SQL += ",J204006 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200106.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             SQL += ",J204006 = ''"
                         End If
@@ -624,13 +624,13 @@ Partial Public Class FPDCLASSjH30
                         '-- 5段階の対象者数 第３段階
                         SQL += ",J204806 = " & Val(wJ2012(43))
                         '-- 開始月
-                        SQL += ",J200107 = '" & wJ2012(44) & "'"
-                        SQL += ",J200207 = '" & If(J200107.Trim <> "", J200107.Substring(0, 2), "") & "'"
-                        SQL += ",J200307 = '" & If(J200107.Trim <> "", J200107.Substring(2, 2), "") & "'"
-                        SQL += ",J200407 = '" & If(J200107.Trim <> "", J200107.Substring(4, 2), "") & "'"
+                        SQL += ",J200107 = '" & Replace(wJ2012(44), "'", "''") & "'"
+                        SQL += ",J200207 = '" & If(J200107.Trim <> "", Mid(J200107, 1, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J200307 = '" & If(J200107.Trim <> "", Mid(J200107, 3, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J200407 = '" & If(J200107.Trim <> "", Mid(J200107, 5, 2).Replace("'", "''"), "") & "'"
                         '-- 介護保険事業名
                         If wNendoW.Trim <> "" And J200107.Trim <> "" Then
-                            SQL += ",J204007 = '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200107.Trim & "'") & "'"
+                            SQL += ",J204007 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200107.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             SQL += ",J204007 = ''"
                         End If
@@ -647,13 +647,13 @@ Partial Public Class FPDCLASSjH30
                         '-- 5段階の対象者数 第３段階
                         SQL += ",J204807 = " & Val(wJ2012(50))
                         '-- 開始月
-                        SQL += ",J200108 = '" & wJ2012(51) & "'"
-                        SQL += ",J200208 = '" & If(J200108.Trim <> "", J200108.Substring(0, 2), "") & "'"
-                        SQL += ",J200308 = '" & If(J200108.Trim <> "", J200108.Substring(2, 2), "") & "'"
-                        SQL += ",J200408 = '" & If(J200108.Trim <> "", J200108.Substring(4, 2), "") & "'"
+                        SQL += ",J200108 = '" & Replace(wJ2012(51), "'", "''") & "'"
+                        SQL += ",J200208 = '" & If(J200108.Trim <> "", Mid(J200108, 1, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J200308 = '" & If(J200108.Trim <> "", Mid(J200108, 3, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J200408 = '" & If(J200108.Trim <> "", Mid(J200108, 5, 2).Replace("'", "''"), "") & "'"
                         '-- 介護保険事業名
                         If wNendoW.Trim <> "" And J200108.Trim <> "" Then
-                            SQL += ",J204008 = '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200108.Trim & "'") & "'"
+                            SQL += ",J204008 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200108.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             SQL += ",J204008 = ''"
                         End If
@@ -670,13 +670,13 @@ Partial Public Class FPDCLASSjH30
                         '-- 5段階の対象者数 第３段階
                         SQL += ",J204808 = " & Val(wJ2012(57))
                         '-- 開始月
-                        SQL += ",J200109 = '" & wJ2012(58) & "'"
-                        SQL += ",J200209 = '" & If(J200109.Trim <> "", J200109.Substring(0, 2), "") & "'"
-                        SQL += ",J200309 = '" & If(J200109.Trim <> "", J200109.Substring(2, 2), "") & "'"
-                        SQL += ",J200409 = '" & If(J200109.Trim <> "", J200109.Substring(4, 2), "") & "'"
+                        SQL += ",J200109 = '" & Replace(wJ2012(58), "'", "''") & "'"
+                        SQL += ",J200209 = '" & If(J200109.Trim <> "", Mid(J200109, 1, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J200309 = '" & If(J200109.Trim <> "", Mid(J200109, 3, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J200409 = '" & If(J200109.Trim <> "", Mid(J200109, 5, 2).Replace("'", "''"), "") & "'"
                         '-- 介護保険事業名
                         If wNendoW.Trim <> "" And J200109.Trim <> "" Then
-                            SQL += ",J204009 = '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200109.Trim & "'") & "'"
+                            SQL += ",J204009 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200109.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             SQL += ",J204009 = ''"
                         End If
@@ -695,13 +695,13 @@ Partial Public Class FPDCLASSjH30
 
                         '-- Y06001_04データ
                         '-- 開始月
-                        SQL += ",J200110 = '" & wJ2013(0) & "'"
-                        SQL += ",J200210 = '" & If(J200110.Trim <> "", J200110.Substring(0, 2), "") & "'"
-                        SQL += ",J200310 = '" & If(J200110.Trim <> "", J200110.Substring(2, 2), "") & "'"
-                        SQL += ",J200410 = '" & If(J200110.Trim <> "", J200110.Substring(4, 2), "") & "'"
+                        SQL += ",J200110 = '" & Replace(wJ2013(0), "'", "''") & "'"
+                        SQL += ",J200210 = '" & If(J200110.Trim <> "", Mid(J200110, 1, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J200310 = '" & If(J200110.Trim <> "", Mid(J200110, 3, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J200410 = '" & If(J200110.Trim <> "", Mid(J200110, 5, 2).Replace("'", "''"), "") & "'"
                         '-- 介護保険事業名
                         If wNendoW.Trim <> "" And J200110.Trim <> "" Then
-                            SQL += ",J204010 = '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200110.Trim & "'") & "'"
+                            SQL += ",J204010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200110.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             SQL += ",J204010 = ''"
                         End If
@@ -718,13 +718,13 @@ Partial Public Class FPDCLASSjH30
                         '-- 5段階の対象者数 第３段階
                         SQL += ",J204810 = " & Val(wJ2013(6))
                         '-- 開始月
-                        SQL += ",J200111 = '" & wJ2013(7) & "'"
-                        SQL += ",J200211 = '" & If(J200111.Trim <> "", J200111.Substring(0, 2), "") & "'"
-                        SQL += ",J200311 = '" & If(J200111.Trim <> "", J200111.Substring(2, 2), "") & "'"
-                        SQL += ",J200411 = '" & If(J200111.Trim <> "", J200111.Substring(4, 2), "") & "'"
+                        SQL += ",J200111 = '" & Replace(wJ2013(7), "'", "''") & "'"
+                        SQL += ",J200211 = '" & If(J200111.Trim <> "", Mid(J200111, 1, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J200311 = '" & If(J200111.Trim <> "", Mid(J200111, 3, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J200411 = '" & If(J200111.Trim <> "", Mid(J200111, 5, 2).Replace("'", "''"), "") & "'"
                         '-- 介護保険事業名
                         If wNendoW.Trim <> "" And J200111.Trim <> "" Then
-                            SQL += ",J204011 = '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200111.Trim & "'") & "'"
+                            SQL += ",J204011 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200111.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             SQL += ",J204011 = ''"
                         End If
@@ -741,13 +741,13 @@ Partial Public Class FPDCLASSjH30
                         '-- 5段階の対象者数 第３段階
                         SQL += ",J204811 = " & Val(wJ2013(13))
                         '-- 開始月
-                        SQL += ",J200112 = '" & wJ2013(14) & "'"
-                        SQL += ",J200212 = '" & If(J200112.Trim <> "", J200112.Substring(0, 2), "") & "'"
-                        SQL += ",J200312 = '" & If(J200112.Trim <> "", J200112.Substring(2, 2), "") & "'"
-                        SQL += ",J200412 = '" & If(J200112.Trim <> "", J200112.Substring(4, 2), "") & "'"
+                        SQL += ",J200112 = '" & Replace(wJ2013(14), "'", "''") & "'"
+                        SQL += ",J200212 = '" & If(J200112.Trim <> "", Mid(J200112, 1, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J200312 = '" & If(J200112.Trim <> "", Mid(J200112, 3, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J200412 = '" & If(J200112.Trim <> "", Mid(J200112, 5, 2).Replace("'", "''"), "") & "'"
                         '-- 介護保険事業名
                         If wNendoW.Trim <> "" And J200112.Trim <> "" Then
-                            SQL += ",J204012 = '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200112.Trim & "'") & "'"
+                            SQL += ",J204012 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200112.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             SQL += ",J204012 = ''"
                         End If
@@ -764,13 +764,13 @@ Partial Public Class FPDCLASSjH30
                         '-- 5段階の対象者数 第３段階
                         SQL += ",J204812 = " & Val(wJ2013(20))
                         '-- 開始月
-                        SQL += ",J200113 = '" & wJ2013(21) & "'"
-                        SQL += ",J200213 = '" & If(J200113.Trim <> "", J200113.Substring(0, 2), "") & "'"
-                        SQL += ",J200313 = '" & If(J200113.Trim <> "", J200113.Substring(2, 2), "") & "'"
-                        SQL += ",J200413 = '" & If(J200113.Trim <> "", J200113.Substring(4, 2), "") & "'"
+                        SQL += ",J200113 = '" & Replace(wJ2013(21), "'", "''") & "'"
+                        SQL += ",J200213 = '" & If(J200113.Trim <> "", Mid(J200113, 1, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J200313 = '" & If(J200113.Trim <> "", Mid(J200113, 3, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J200413 = '" & If(J200113.Trim <> "", Mid(J200113, 5, 2).Replace("'", "''"), "") & "'"
                         '-- 介護保険事業名
                         If wNendoW.Trim <> "" And J200113.Trim <> "" Then
-                            SQL += ",J204013 = '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200113.Trim & "'") & "'"
+                            SQL += ",J204013 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200113.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             SQL += ",J204013 = ''"
                         End If
@@ -787,13 +787,13 @@ Partial Public Class FPDCLASSjH30
                         '-- 5段階の対象者数 第３段階
                         SQL += ",J204813 = " & Val(wJ2013(27))
                         '-- 開始月
-                        SQL += ",J200114 = '" & wJ2013(28) & "'"
-                        SQL += ",J200214 = '" & If(J200114.Trim <> "", J200114.Substring(0, 2), "") & "'"
-                        SQL += ",J200314 = '" & If(J200114.Trim <> "", J200114.Substring(2, 2), "") & "'"
-                        SQL += ",J200414 = '" & If(J200114.Trim <> "", J200114.Substring(4, 2), "") & "'"
+                        SQL += ",J200114 = '" & Replace(wJ2013(28), "'", "''") & "'"
+                        SQL += ",J200214 = '" & If(J200114.Trim <> "", Mid(J200114, 1, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J200314 = '" & If(J200114.Trim <> "", Mid(J200114, 3, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J200414 = '" & If(J200114.Trim <> "", Mid(J200114, 5, 2).Replace("'", "''"), "") & "'"
                         '-- 介護保険事業名
                         If wNendoW.Trim <> "" And J200114.Trim <> "" Then
-                            SQL += ",J204014 = '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200114.Trim & "'") & "'"
+                            SQL += ",J204014 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200114.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             SQL += ",J204014 = ''"
                         End If
@@ -810,13 +810,13 @@ Partial Public Class FPDCLASSjH30
                         '-- 5段階の対象者数 第３段階
                         SQL += ",J204814 = " & Val(wJ2013(34))
                         '-- 開始月
-                        SQL += ",J200115 = '" & wJ2013(35) & "'"
-                        SQL += ",J200215 = '" & If(J200115.Trim <> "", J200115.Substring(0, 2), "") & "'"
-                        SQL += ",J200315 = '" & If(J200115.Trim <> "", J200115.Substring(2, 2), "") & "'"
-                        SQL += ",J200415 = '" & If(J200115.Trim <> "", J200115.Substring(4, 2), "") & "'"
+                        SQL += ",J200115 = '" & Replace(wJ2013(35), "'", "''") & "'"
+                        SQL += ",J200215 = '" & If(J200115.Trim <> "", Mid(J200115, 1, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J200315 = '" & If(J200115.Trim <> "", Mid(J200115, 3, 2).Replace("'", "''"), "") & "'"
+                        SQL += ",J200415 = '" & If(J200115.Trim <> "", Mid(J200115, 5, 2).Replace("'", "''"), "") & "'"
                         '-- 介護保険事業名
                         If wNendoW.Trim <> "" And J200115.Trim <> "" Then
-                            SQL += ",J204015 = '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200115.Trim & "'") & "'"
+                            SQL += ",J204015 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200115.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             SQL += ",J204015 = ''"
                         End If
@@ -1254,13 +1254,13 @@ Partial Public Class FPDCLASSjH30
                             SQL += "," & Val(JISYFDW2(19, wRenban))
                             SQL += "," & Val(JISYFDW2(23, wRenban))
                             SQL += "," & Val(JISYFDW2(24, wRenban))
-                            SQL += ", '" & JISYFDW2(25, wRenban) & "'"
-                            SQL += ",'" & If(J100101.Trim <> "", J100101.Substring(0, 2), "") & "'"
-                            SQL += ",'" & If(J100101.Trim <> "", J100101.Substring(2, 2), "") & "'"
-                            SQL += ",'" & If(J100101.Trim <> "", J100101.Substring(4, 2), "") & "'"
+                            SQL += ", '" & Replace(JISYFDW2(25, wRenban), "'", "''") & "'"
+                            SQL += ",'" & If(J100101.Trim <> "", Mid(J100101, 1, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J100101.Trim <> "", Mid(J100101, 3, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J100101.Trim <> "", Mid(J100101, 5, 2).Replace("'", "''"), "") & "'"
                             '-- 介護保険事業名
                             If wNendoW.Trim <> "" And J100101.Trim <> "" Then
-                                SQL += ", '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100101.Trim & "'") & "'"
+                                SQL += ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100101.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SQL += ",''"
                             End If
@@ -1270,13 +1270,13 @@ Partial Public Class FPDCLASSjH30
                             SQL += "," & Val(JISYFDW2(29, wRenban))
                             SQL += "," & Val(JISYFDW2(30, wRenban))
                             SQL += "," & Val(JISYFDW2(31, wRenban))
-                            SQL += ", '" & JISYFDW2(32, wRenban) & "'"
-                            SQL += ",'" & If(J100102.Trim <> "", J100102.Substring(0, 2), "") & "'"
-                            SQL += ",'" & If(J100102.Trim <> "", J100102.Substring(2, 2), "") & "'"
-                            SQL += ",'" & If(J100102.Trim <> "", J100102.Substring(4, 2), "") & "'"
+                            SQL += ", '" & Replace(JISYFDW2(32, wRenban), "'", "''") & "'"
+                            SQL += ",'" & If(J100102.Trim <> "", Mid(J100102, 1, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J100102.Trim <> "", Mid(J100102, 3, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J100102.Trim <> "", Mid(J100102, 5, 2).Replace("'", "''"), "") & "'"
                             '-- 介護保険事業名
                             If wNendoW.Trim <> "" And J100102.Trim <> "" Then
-                                SQL += ", '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100102.Trim & "'") & "'"
+                                SQL += ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100102.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SQL += ",''"
                             End If
@@ -1286,13 +1286,13 @@ Partial Public Class FPDCLASSjH30
                             SQL += "," & Val(JISYFDW2(36, wRenban))
                             SQL += "," & Val(JISYFDW2(37, wRenban))
                             SQL += "," & Val(JISYFDW2(38, wRenban))
-                            SQL += ", '" & JISYFDW2(39, wRenban) & "'"
-                            SQL += ",'" & If(J100103.Trim <> "", J100103.Substring(0, 2), "") & "'"
-                            SQL += ",'" & If(J100103.Trim <> "", J100103.Substring(2, 2), "") & "'"
-                            SQL += ",'" & If(J100103.Trim <> "", J100103.Substring(4, 2), "") & "'"
+                            SQL += ", '" & Replace(JISYFDW2(39, wRenban), "'", "''") & "'"
+                            SQL += ",'" & If(J100103.Trim <> "", Mid(J100103, 1, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J100103.Trim <> "", Mid(J100103, 3, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J100103.Trim <> "", Mid(J100103, 5, 2).Replace("'", "''"), "") & "'"
                             '-- 介護保険事業名
                             If wNendoW.Trim <> "" And J100103.Trim <> "" Then
-                                SQL += ", '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100103.Trim & "'") & "'"
+                                SQL += ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100103.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SQL += ",''"
                             End If
@@ -1302,13 +1302,13 @@ Partial Public Class FPDCLASSjH30
                             SQL += "," & Val(JISYFDW2(43, wRenban))
                             SQL += "," & Val(JISYFDW2(44, wRenban))
                             SQL += "," & Val(JISYFDW2(45, wRenban))
-                            SQL += ", '" & JISYFDW2(46, wRenban) & "'"
-                            SQL += ",'" & If(J100104.Trim <> "", J100104.Substring(0, 2), "") & "'"
-                            SQL += ",'" & If(J100104.Trim <> "", J100104.Substring(2, 2), "") & "'"
-                            SQL += ",'" & If(J100104.Trim <> "", J100104.Substring(4, 2), "") & "'"
+                            SQL += ", '" & Replace(JISYFDW2(46, wRenban), "'", "''") & "'"
+                            SQL += ",'" & If(J100104.Trim <> "", Mid(J100104, 1, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J100104.Trim <> "", Mid(J100104, 3, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J100104.Trim <> "", Mid(J100104, 5, 2).Replace("'", "''"), "") & "'"
                             '-- 介護保険事業名
                             If wNendoW.Trim <> "" And J100104.Trim <> "" Then
-                                SQL += ", '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100104.Trim & "'") & "'"
+                                SQL += ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100104.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SQL += ",''"
                             End If
@@ -1318,13 +1318,13 @@ Partial Public Class FPDCLASSjH30
                             SQL += "," & Val(JISYFDW2(50, wRenban))
                             SQL += "," & Val(JISYFDW2(51, wRenban))
                             SQL += "," & Val(JISYFDW2(52, wRenban))
-                            SQL += ", '" & JISYFDW2(53, wRenban) & "'"
-                            SQL += ",'" & If(J100105.Trim <> "", J100105.Substring(0, 2), "") & "'"
-                            SQL += ",'" & If(J100105.Trim <> "", J100105.Substring(2, 2), "") & "'"
-                            SQL += ",'" & If(J100105.Trim <> "", J100105.Substring(4, 2), "") & "'"
+                            SQL += ", '" & Replace(JISYFDW2(53, wRenban), "'", "''") & "'"
+                            SQL += ",'" & If(J100105.Trim <> "", Mid(J100105, 1, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J100105.Trim <> "", Mid(J100105, 3, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J100105.Trim <> "", Mid(J100105, 5, 2).Replace("'", "''"), "") & "'"
                             '-- 介護保険事業名
                             If wNendoW.Trim <> "" And J100105.Trim <> "" Then
-                                SQL += ", '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100105.Trim & "'") & "'"
+                                SQL += ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100105.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SQL += ",''"
                             End If
@@ -1334,13 +1334,13 @@ Partial Public Class FPDCLASSjH30
                             SQL += "," & Val(JISYFDW2(57, wRenban))
                             SQL += "," & Val(JISYFDW2(58, wRenban))
                             SQL += "," & Val(JISYFDW2(59, wRenban))
-                            SQL += ", '" & JISYFDW2(60, wRenban) & "'"
-                            SQL += ",'" & If(J100106.Trim <> "", J100106.Substring(0, 2), "") & "'"
-                            SQL += ",'" & If(J100106.Trim <> "", J100106.Substring(2, 2), "") & "'"
-                            SQL += ",'" & If(J100106.Trim <> "", J100106.Substring(4, 2), "") & "'"
+                            SQL += ", '" & Replace(JISYFDW2(60, wRenban), "'", "''") & "'"
+                            SQL += ",'" & If(J100106.Trim <> "", Mid(J100106, 1, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J100106.Trim <> "", Mid(J100106, 3, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J100106.Trim <> "", Mid(J100106, 5, 2).Replace("'", "''"), "") & "'"
                             '-- 介護保険事業名
                             If wNendoW.Trim <> "" And J100106.Trim <> "" Then
-                                SQL += ", '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100106.Trim & "'") & "'"
+                                SQL += ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100106.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SQL += ",''"
                             End If
@@ -1350,13 +1350,13 @@ Partial Public Class FPDCLASSjH30
                             SQL += "," & Val(JISYFDW2(64, wRenban))
                             SQL += "," & Val(JISYFDW2(65, wRenban))
                             SQL += "," & Val(JISYFDW2(66, wRenban))
-                            SQL += ", '" & JISYFDW2(67, wRenban) & "'"
-                            SQL += ",'" & If(J100107.Trim <> "", J100107.Substring(0, 2), "") & "'"
-                            SQL += ",'" & If(J100107.Trim <> "", J100107.Substring(2, 2), "") & "'"
-                            SQL += ",'" & If(J100107.Trim <> "", J100107.Substring(4, 2), "") & "'"
+                            SQL += ", '" & Replace(JISYFDW2(67, wRenban), "'", "''") & "'"
+                            SQL += ",'" & If(J100107.Trim <> "", Mid(J100107, 1, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J100107.Trim <> "", Mid(J100107, 3, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J100107.Trim <> "", Mid(J100107, 5, 2).Replace("'", "''"), "") & "'"
                             '-- 介護保険事業名
                             If wNendoW.Trim <> "" And J100107.Trim <> "" Then
-                                SQL += ", '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100107.Trim & "'") & "'"
+                                SQL += ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100107.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SQL += ",''"
                             End If
@@ -1366,13 +1366,13 @@ Partial Public Class FPDCLASSjH30
                             SQL += "," & Val(JISYFDW2(71, wRenban))
                             SQL += "," & Val(JISYFDW2(72, wRenban))
                             SQL += "," & Val(JISYFDW2(73, wRenban))
-                            SQL += ", '" & JISYFDW2(74, wRenban) & "'"
-                            SQL += ",'" & If(J100108.Trim <> "", J100108.Substring(0, 2), "") & "'"
-                            SQL += ",'" & If(J100108.Trim <> "", J100108.Substring(2, 2), "") & "'"
-                            SQL += ",'" & If(J100108.Trim <> "", J100108.Substring(4, 2), "") & "'"
+                            SQL += ", '" & Replace(JISYFDW2(74, wRenban), "'", "''") & "'"
+                            SQL += ",'" & If(J100108.Trim <> "", Mid(J100108, 1, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J100108.Trim <> "", Mid(J100108, 3, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J100108.Trim <> "", Mid(J100108, 5, 2).Replace("'", "''"), "") & "'"
                             '-- 介護保険事業名
                             If wNendoW.Trim <> "" And J100108.Trim <> "" Then
-                                SQL += ", '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100108.Trim & "'") & "'"
+                                SQL += ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100108.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SQL += ",''"
                             End If
@@ -1382,13 +1382,13 @@ Partial Public Class FPDCLASSjH30
                             SQL += "," & Val(JISYFDW2(78, wRenban))
                             SQL += "," & Val(JISYFDW2(79, wRenban))
                             SQL += "," & Val(JISYFDW2(80, wRenban))
-                            SQL += ", '" & JISYFDW2(81, wRenban) & "'"
-                            SQL += ",'" & If(J100109.Trim <> "", J100109.Substring(0, 2), "") & "'"
-                            SQL += ",'" & If(J100109.Trim <> "", J100109.Substring(2, 2), "") & "'"
-                            SQL += ",'" & If(J100109.Trim <> "", J100109.Substring(4, 2), "") & "'"
+                            SQL += ", '" & Replace(JISYFDW2(81, wRenban), "'", "''") & "'"
+                            SQL += ",'" & If(J100109.Trim <> "", Mid(J100109, 1, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J100109.Trim <> "", Mid(J100109, 3, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J100109.Trim <> "", Mid(J100109, 5, 2).Replace("'", "''"), "") & "'"
                             '-- 介護保険事業名
                             If wNendoW.Trim <> "" And J100109.Trim <> "" Then
-                                SQL += ", '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100109.Trim & "'") & "'"
+                                SQL += ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100109.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SQL += ",''"
                             End If
@@ -1400,13 +1400,13 @@ Partial Public Class FPDCLASSjH30
                             SQL += "," & Val(JISYFDW2(87, wRenban))
 
                             '-- Y06001_02データ（ALL）
-                            SQL += ", '" & wJ2011(0) & "'"
-                            SQL += ",'" & If(J100110.Trim <> "", J100110.Substring(0, 2), "") & "'"
-                            SQL += ",'" & If(J100110.Trim <> "", J100110.Substring(2, 2), "") & "'"
-                            SQL += ",'" & If(J100110.Trim <> "", J100110.Substring(4, 2), "") & "'"
+                            SQL += ", '" & Replace(wJ2011(0), "'", "''") & "'"
+                            SQL += ",'" & If(J100110.Trim <> "", Mid(J100110, 1, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J100110.Trim <> "", Mid(J100110, 3, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J100110.Trim <> "", Mid(J100110, 5, 2).Replace("'", "''"), "") & "'"
                             '-- 介護保険事業名
                             If wNendoW.Trim <> "" And J100110.Trim <> "" Then
-                                SQL += ", '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100110.Trim & "'") & "'"
+                                SQL += ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100110.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SQL += ",''"
                             End If
@@ -1416,13 +1416,13 @@ Partial Public Class FPDCLASSjH30
                             SQL += "," & Val(wJ2011(4))
                             SQL += "," & Val(wJ2011(5))
                             SQL += "," & Val(wJ2011(6))
-                            SQL += ", '" & wJ2011(7) & "'"
-                            SQL += ",'" & If(J100111.Trim <> "", J100111.Substring(0, 2), "") & "'"
-                            SQL += ",'" & If(J100111.Trim <> "", J100111.Substring(2, 2), "") & "'"
-                            SQL += ",'" & If(J100111.Trim <> "", J100111.Substring(4, 2), "") & "'"
+                            SQL += ", '" & Replace(wJ2011(7), "'", "''") & "'"
+                            SQL += ",'" & If(J100111.Trim <> "", Mid(J100111, 1, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J100111.Trim <> "", Mid(J100111, 3, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J100111.Trim <> "", Mid(J100111, 5, 2).Replace("'", "''"), "") & "'"
                             '-- 介護保険事業名
                             If wNendoW.Trim <> "" And J100111.Trim <> "" Then
-                                SQL += ", '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100111.Trim & "'") & "'"
+                                SQL += ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100111.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SQL += ",''"
                             End If
@@ -1432,13 +1432,13 @@ Partial Public Class FPDCLASSjH30
                             SQL += "," & Val(wJ2011(11))
                             SQL += "," & Val(wJ2011(12))
                             SQL += "," & Val(wJ2011(13))
-                            SQL += ", '" & wJ2011(14) & "'"
-                            SQL += ",'" & If(J100112.Trim <> "", J100112.Substring(0, 2), "") & "'"
-                            SQL += ",'" & If(J100112.Trim <> "", J100112.Substring(2, 2), "") & "'"
-                            SQL += ",'" & If(J100112.Trim <> "", J100112.Substring(4, 2), "") & "'"
+                            SQL += ", '" & Replace(wJ2011(14), "'", "''") & "'"
+                            SQL += ",'" & If(J100112.Trim <> "", Mid(J100112, 1, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J100112.Trim <> "", Mid(J100112, 3, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J100112.Trim <> "", Mid(J100112, 5, 2).Replace("'", "''"), "") & "'"
                             '-- 介護保険事業名
                             If wNendoW.Trim <> "" And J100112.Trim <> "" Then
-                                SQL += ", '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100112.Trim & "'") & "'"
+                                SQL += ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100112.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SQL += ",''"
                             End If
@@ -1448,13 +1448,13 @@ Partial Public Class FPDCLASSjH30
                             SQL += "," & Val(wJ2011(18))
                             SQL += "," & Val(wJ2011(19))
                             SQL += "," & Val(wJ2011(20))
-                            SQL += ", '" & wJ2011(21) & "'"
-                            SQL += ",'" & If(J100113.Trim <> "", J100113.Substring(0, 2), "") & "'"
-                            SQL += ",'" & If(J100113.Trim <> "", J100113.Substring(2, 2), "") & "'"
-                            SQL += ",'" & If(J100113.Trim <> "", J100113.Substring(4, 2), "") & "'"
+                            SQL += ", '" & Replace(wJ2011(21), "'", "''") & "'"
+                            SQL += ",'" & If(J100113.Trim <> "", Mid(J100113, 1, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J100113.Trim <> "", Mid(J100113, 3, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J100113.Trim <> "", Mid(J100113, 5, 2).Replace("'", "''"), "") & "'"
                             '-- 介護保険事業名
                             If wNendoW.Trim <> "" And J100113.Trim <> "" Then
-                                SQL += ", '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100113.Trim & "'") & "'"
+                                SQL += ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100113.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SQL += ",''"
                             End If
@@ -1464,13 +1464,13 @@ Partial Public Class FPDCLASSjH30
                             SQL += "," & Val(wJ2011(25))
                             SQL += "," & Val(wJ2011(26))
                             SQL += "," & Val(wJ2011(27))
-                            SQL += ", '" & wJ2011(28) & "'"
-                            SQL += ",'" & If(J100114.Trim <> "", J100114.Substring(0, 2), "") & "'"
-                            SQL += ",'" & If(J100114.Trim <> "", J100114.Substring(2, 2), "") & "'"
-                            SQL += ",'" & If(J100114.Trim <> "", J100114.Substring(4, 2), "") & "'"
+                            SQL += ", '" & Replace(wJ2011(28), "'", "''") & "'"
+                            SQL += ",'" & If(J100114.Trim <> "", Mid(J100114, 1, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J100114.Trim <> "", Mid(J100114, 3, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J100114.Trim <> "", Mid(J100114, 5, 2).Replace("'", "''"), "") & "'"
                             '-- 介護保険事業名
                             If wNendoW.Trim <> "" And J100114.Trim <> "" Then
-                                SQL += ", '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100114.Trim & "'") & "'"
+                                SQL += ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100114.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SQL += ",''"
                             End If
@@ -1480,13 +1480,13 @@ Partial Public Class FPDCLASSjH30
                             SQL += "," & Val(wJ2011(32))
                             SQL += "," & Val(wJ2011(33))
                             SQL += "," & Val(wJ2011(34))
-                            SQL += ", '" & wJ2011(35) & "'"
-                            SQL += ",'" & If(J100115.Trim <> "", J100115.Substring(0, 2), "") & "'"
-                            SQL += ",'" & If(J100115.Trim <> "", J100115.Substring(2, 2), "") & "'"
-                            SQL += ",'" & If(J100115.Trim <> "", J100115.Substring(4, 2), "") & "'"
+                            SQL += ", '" & Replace(wJ2011(35), "'", "''") & "'"
+                            SQL += ",'" & If(J100115.Trim <> "", Mid(J100115, 1, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J100115.Trim <> "", Mid(J100115, 3, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J100115.Trim <> "", Mid(J100115, 5, 2).Replace("'", "''"), "") & "'"
                             '-- 介護保険事業名
                             If wNendoW.Trim <> "" And J100115.Trim <> "" Then
-                                SQL += ", '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100115.Trim & "'") & "'"
+                                SQL += ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J100115.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SQL += ",''"
                             End If
@@ -1512,13 +1512,13 @@ Partial Public Class FPDCLASSjH30
                             '-- Y06001_03データ（Ⅰ)
                             SQL += "," & Val(wJ2012(0))
                             SQL += "," & Val(wJ2012(1))
-                            SQL += ", '" & wJ2012(2) & "'"
-                            SQL += ",'" & If(J200101.Trim <> "", J200101.Substring(0, 2), "") & "'"
-                            SQL += ",'" & If(J200101.Trim <> "", J200101.Substring(2, 2), "") & "'"
-                            SQL += ",'" & If(J200101.Trim <> "", J200101.Substring(4, 2), "") & "'"
+                            SQL += ", '" & Replace(wJ2012(2), "'", "''") & "'"
+                            SQL += ",'" & If(J200101.Trim <> "", Mid(J200101, 1, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J200101.Trim <> "", Mid(J200101, 3, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J200101.Trim <> "", Mid(J200101, 5, 2).Replace("'", "''"), "") & "'"
                             '-- 介護保険事業名
                             If wNendoW.Trim <> "" And J200101.Trim <> "" Then
-                                SQL += ", '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200101.Trim & "'") & "'"
+                                SQL += ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200101.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SQL += ",''"
                             End If
@@ -1528,13 +1528,13 @@ Partial Public Class FPDCLASSjH30
                             SQL += "," & Val(wJ2012(6))
                             SQL += "," & Val(wJ2012(7))
                             SQL += "," & Val(wJ2012(8))
-                            SQL += ", '" & wJ2012(9) & "'"
-                            SQL += ",'" & If(J200102.Trim <> "", J200102.Substring(0, 2), "") & "'"
-                            SQL += ",'" & If(J200102.Trim <> "", J200102.Substring(2, 2), "") & "'"
-                            SQL += ",'" & If(J200102.Trim <> "", J200102.Substring(4, 2), "") & "'"
+                            SQL += ", '" & Replace(wJ2012(9), "'", "''") & "'"
+                            SQL += ",'" & If(J200102.Trim <> "", Mid(J200102, 1, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J200102.Trim <> "", Mid(J200102, 3, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J200102.Trim <> "", Mid(J200102, 5, 2).Replace("'", "''"), "") & "'"
                             '-- 介護保険事業名
                             If wNendoW.Trim <> "" And J200102.Trim <> "" Then
-                                SQL += ", '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200102.Trim & "'") & "'"
+                                SQL += ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200102.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SQL += ",''"
                             End If
@@ -1544,13 +1544,13 @@ Partial Public Class FPDCLASSjH30
                             SQL += "," & Val(wJ2012(13))
                             SQL += "," & Val(wJ2012(14))
                             SQL += "," & Val(wJ2012(15))
-                            SQL += ", '" & wJ2012(16) & "'"
-                            SQL += ",'" & If(J200103.Trim <> "", J200103.Substring(0, 2), "") & "'"
-                            SQL += ",'" & If(J200103.Trim <> "", J200103.Substring(2, 2), "") & "'"
-                            SQL += ",'" & If(J200103.Trim <> "", J200103.Substring(4, 2), "") & "'"
+                            SQL += ", '" & Replace(wJ2012(16), "'", "''") & "'"
+                            SQL += ",'" & If(J200103.Trim <> "", Mid(J200103, 1, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J200103.Trim <> "", Mid(J200103, 3, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J200103.Trim <> "", Mid(J200103, 5, 2).Replace("'", "''"), "") & "'"
                             '-- 介護保険事業名
                             If wNendoW.Trim <> "" And J200103.Trim <> "" Then
-                                SQL += ", '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200103.Trim & "'") & "'"
+                                SQL += ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200103.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SQL += ",''"
                             End If
@@ -1560,13 +1560,13 @@ Partial Public Class FPDCLASSjH30
                             SQL += "," & Val(wJ2012(20))
                             SQL += "," & Val(wJ2012(21))
                             SQL += "," & Val(wJ2012(22))
-                            SQL += ", '" & wJ2012(23) & "'"
-                            SQL += ",'" & If(J200104.Trim <> "", J200104.Substring(0, 2), "") & "'"
-                            SQL += ",'" & If(J200104.Trim <> "", J200104.Substring(2, 2), "") & "'"
-                            SQL += ",'" & If(J200104.Trim <> "", J200104.Substring(4, 2), "") & "'"
+                            SQL += ", '" & Replace(wJ2012(23), "'", "''") & "'"
+                            SQL += ",'" & If(J200104.Trim <> "", Mid(J200104, 1, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J200104.Trim <> "", Mid(J200104, 3, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J200104.Trim <> "", Mid(J200104, 5, 2).Replace("'", "''"), "") & "'"
                             '-- 介護保険事業名
                             If wNendoW.Trim <> "" And J200104.Trim <> "" Then
-                                SQL += ", '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200104.Trim & "'") & "'"
+                                SQL += ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200104.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SQL += ",''"
                             End If
@@ -1576,13 +1576,13 @@ Partial Public Class FPDCLASSjH30
                             SQL += "," & Val(wJ2012(27))
                             SQL += "," & Val(wJ2012(28))
                             SQL += "," & Val(wJ2012(29))
-                            SQL += ", '" & wJ2012(30) & "'"
-                            SQL += ",'" & If(J200105.Trim <> "", J200105.Substring(0, 2), "") & "'"
-                            SQL += ",'" & If(J200105.Trim <> "", J200105.Substring(2, 2), "") & "'"
-                            SQL += ",'" & If(J200105.Trim <> "", J200105.Substring(4, 2), "") & "'"
+                            SQL += ", '" & Replace(wJ2012(30), "'", "''") & "'"
+                            SQL += ",'" & If(J200105.Trim <> "", Mid(J200105, 1, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J200105.Trim <> "", Mid(J200105, 3, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J200105.Trim <> "", Mid(J200105, 5, 2).Replace("'", "''"), "") & "'"
                             '-- 介護保険事業名
                             If wNendoW.Trim <> "" And J200105.Trim <> "" Then
-                                SQL += ", '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200105.Trim & "'") & "'"
+                                SQL += ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200105.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SQL += ",''"
                             End If
@@ -1592,13 +1592,13 @@ Partial Public Class FPDCLASSjH30
                             SQL += "," & Val(wJ2012(34))
                             SQL += "," & Val(wJ2012(35))
                             SQL += "," & Val(wJ2012(36))
-                            SQL += ", '" & wJ2012(37) & "'"
-                            SQL += ",'" & If(J200106.Trim <> "", J200106.Substring(0, 2), "") & "'"
-                            SQL += ",'" & If(J200106.Trim <> "", J200106.Substring(2, 2), "") & "'"
-                            SQL += ",'" & If(J200106.Trim <> "", J200106.Substring(4, 2), "") & "'"
+                            SQL += ", '" & Replace(wJ2012(37), "'", "''") & "'"
+                            SQL += ",'" & If(J200106.Trim <> "", Mid(J200106, 1, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J200106.Trim <> "", Mid(J200106, 3, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J200106.Trim <> "", Mid(J200106, 5, 2).Replace("'", "''"), "") & "'"
                             '-- 介護保険事業名
                             If wNendoW.Trim <> "" And J200106.Trim <> "" Then
-                                SQL += ", '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200106.Trim & "'") & "'"
+                                SQL += ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200106.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SQL += ",''"
                             End If
@@ -1608,13 +1608,13 @@ Partial Public Class FPDCLASSjH30
                             SQL += "," & Val(wJ2012(41))
                             SQL += "," & Val(wJ2012(42))
                             SQL += "," & Val(wJ2012(43))
-                            SQL += ", '" & wJ2012(44) & "'"
-                            SQL += ",'" & If(J200107.Trim <> "", J200107.Substring(0, 2), "") & "'"
-                            SQL += ",'" & If(J200107.Trim <> "", J200107.Substring(2, 2), "") & "'"
-                            SQL += ",'" & If(J200107.Trim <> "", J200107.Substring(4, 2), "") & "'"
+                            SQL += ", '" & Replace(wJ2012(44), "'", "''") & "'"
+                            SQL += ",'" & If(J200107.Trim <> "", Mid(J200107, 1, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J200107.Trim <> "", Mid(J200107, 3, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J200107.Trim <> "", Mid(J200107, 5, 2).Replace("'", "''"), "") & "'"
                             '-- 介護保険事業名
                             If wNendoW.Trim <> "" And J200107.Trim <> "" Then
-                                SQL += ", '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200107.Trim & "'") & "'"
+                                SQL += ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200107.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SQL += ",''"
                             End If
@@ -1624,13 +1624,13 @@ Partial Public Class FPDCLASSjH30
                             SQL += "," & Val(wJ2012(48))
                             SQL += "," & Val(wJ2012(49))
                             SQL += "," & Val(wJ2012(50))
-                            SQL += ", '" & wJ2012(51) & "'"
-                            SQL += ",'" & If(J200108.Trim <> "", J200108.Substring(0, 2), "") & "'"
-                            SQL += ",'" & If(J200108.Trim <> "", J200108.Substring(2, 2), "") & "'"
-                            SQL += ",'" & If(J200108.Trim <> "", J200108.Substring(4, 2), "") & "'"
+                            SQL += ", '" & Replace(wJ2012(51), "'", "''") & "'"
+                            SQL += ",'" & If(J200108.Trim <> "", Mid(J200108, 1, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J200108.Trim <> "", Mid(J200108, 3, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J200108.Trim <> "", Mid(J200108, 5, 2).Replace("'", "''"), "") & "'"
                             '-- 介護保険事業名
                             If wNendoW.Trim <> "" And J200108.Trim <> "" Then
-                                SQL += ", '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200108.Trim & "'") & "'"
+                                SQL += ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200108.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SQL += ",''"
                             End If
@@ -1640,13 +1640,13 @@ Partial Public Class FPDCLASSjH30
                             SQL += "," & Val(wJ2012(55))
                             SQL += "," & Val(wJ2012(56))
                             SQL += "," & Val(wJ2012(57))
-                            SQL += ", '" & wJ2012(58) & "'"
-                            SQL += ",'" & If(J200109.Trim <> "", J200109.Substring(0, 2), "") & "'"
-                            SQL += ",'" & If(J200109.Trim <> "", J200109.Substring(2, 2), "") & "'"
-                            SQL += ",'" & If(J200109.Trim <> "", J200109.Substring(4, 2), "") & "'"
+                            SQL += ", '" & Replace(wJ2012(58), "'", "''") & "'"
+                            SQL += ",'" & If(J200109.Trim <> "", Mid(J200109, 1, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J200109.Trim <> "", Mid(J200109, 3, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J200109.Trim <> "", Mid(J200109, 5, 2).Replace("'", "''"), "") & "'"
                             '-- 介護保険事業名
                             If wNendoW.Trim <> "" And J200109.Trim <> "" Then
-                                SQL += ", '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200109.Trim & "'") & "'"
+                                SQL += ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200109.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SQL += ",''"
                             End If
@@ -1658,13 +1658,13 @@ Partial Public Class FPDCLASSjH30
                             SQL += "," & Val(wJ2012(64))
 
                             '-- Y06001_04データ
-                            SQL += ", '" & wJ2013(0) & "'"
-                            SQL += ",'" & If(J200110.Trim <> "", J200110.Substring(0, 2), "") & "'"
-                            SQL += ",'" & If(J200110.Trim <> "", J200110.Substring(2, 2), "") & "'"
-                            SQL += ",'" & If(J200110.Trim <> "", J200110.Substring(4, 2), "") & "'"
+                            SQL += ", '" & Replace(wJ2013(0), "'", "''") & "'"
+                            SQL += ",'" & If(J200110.Trim <> "", Mid(J200110, 1, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J200110.Trim <> "", Mid(J200110, 3, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J200110.Trim <> "", Mid(J200110, 5, 2).Replace("'", "''"), "") & "'"
                             '-- 介護保険事業名
                             If wNendoW.Trim <> "" And J200110.Trim <> "" Then
-                                SQL += ", '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200110.Trim & "'") & "'"
+                                SQL += ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200110.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SQL += ",''"
                             End If
@@ -1674,13 +1674,13 @@ Partial Public Class FPDCLASSjH30
                             SQL += "," & Val(wJ2013(4))
                             SQL += "," & Val(wJ2013(5))
                             SQL += "," & Val(wJ2013(6))
-                            SQL += ", '" & wJ2013(7) & "'"
-                            SQL += ",'" & If(J200111.Trim <> "", J200111.Substring(0, 2), "") & "'"
-                            SQL += ",'" & If(J200111.Trim <> "", J200111.Substring(2, 2), "") & "'"
-                            SQL += ",'" & If(J200111.Trim <> "", J200111.Substring(4, 2), "") & "'"
+                            SQL += ", '" & Replace(wJ2013(7), "'", "''") & "'"
+                            SQL += ",'" & If(J200111.Trim <> "", Mid(J200111, 1, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J200111.Trim <> "", Mid(J200111, 3, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J200111.Trim <> "", Mid(J200111, 5, 2).Replace("'", "''"), "") & "'"
                             '-- 介護保険事業名
                             If wNendoW.Trim <> "" And J200111.Trim <> "" Then
-                                SQL += ", '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200111.Trim & "'") & "'"
+                                SQL += ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200111.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SQL += ",''"
                             End If
@@ -1690,13 +1690,13 @@ Partial Public Class FPDCLASSjH30
                             SQL += "," & Val(wJ2013(11))
                             SQL += "," & Val(wJ2013(12))
                             SQL += "," & Val(wJ2013(13))
-                            SQL += ", '" & wJ2013(14) & "'"
-                            SQL += ",'" & If(J200112.Trim <> "", J200112.Substring(0, 2), "") & "'"
-                            SQL += ",'" & If(J200112.Trim <> "", J200112.Substring(2, 2), "") & "'"
-                            SQL += ",'" & If(J200112.Trim <> "", J200112.Substring(4, 2), "") & "'"
+                            SQL += ", '" & Replace(wJ2013(14), "'", "''") & "'"
+                            SQL += ",'" & If(J200112.Trim <> "", Mid(J200112, 1, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J200112.Trim <> "", Mid(J200112, 3, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J200112.Trim <> "", Mid(J200112, 5, 2).Replace("'", "''"), "") & "'"
                             '-- 介護保険事業名
                             If wNendoW.Trim <> "" And J200112.Trim <> "" Then
-                                SQL += ", '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200112.Trim & "'") & "'"
+                                SQL += ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200112.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SQL += ",''"
                             End If
@@ -1706,13 +1706,13 @@ Partial Public Class FPDCLASSjH30
                             SQL += "," & Val(wJ2013(18))
                             SQL += "," & Val(wJ2013(19))
                             SQL += "," & Val(wJ2013(20))
-                            SQL += ", '" & wJ2013(21) & "'"
-                            SQL += ",'" & If(J200113.Trim <> "", J200113.Substring(0, 2), "") & "'"
-                            SQL += ",'" & If(J200113.Trim <> "", J200113.Substring(2, 2), "") & "'"
-                            SQL += ",'" & If(J200113.Trim <> "", J200113.Substring(4, 2), "") & "'"
+                            SQL += ", '" & Replace(wJ2013(21), "'", "''") & "'"
+                            SQL += ",'" & If(J200113.Trim <> "", Mid(J200113, 1, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J200113.Trim <> "", Mid(J200113, 3, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J200113.Trim <> "", Mid(J200113, 5, 2).Replace("'", "''"), "") & "'"
                             '-- 介護保険事業名
                             If wNendoW.Trim <> "" And J200113.Trim <> "" Then
-                                SQL += ", '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200113.Trim & "'") & "'"
+                                SQL += ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200113.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SQL += ",''"
                             End If
@@ -1722,13 +1722,13 @@ Partial Public Class FPDCLASSjH30
                             SQL += "," & Val(wJ2013(25))
                             SQL += "," & Val(wJ2013(26))
                             SQL += "," & Val(wJ2013(27))
-                            SQL += ", '" & wJ2013(28) & "'"
-                            SQL += ",'" & If(J200114.Trim <> "", J200114.Substring(0, 2), "") & "'"
-                            SQL += ",'" & If(J200114.Trim <> "", J200114.Substring(2, 2), "") & "'"
-                            SQL += ",'" & If(J200114.Trim <> "", J200114.Substring(4, 2), "") & "'"
+                            SQL += ", '" & Replace(wJ2013(28), "'", "''") & "'"
+                            SQL += ",'" & If(J200114.Trim <> "", Mid(J200114, 1, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J200114.Trim <> "", Mid(J200114, 3, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J200114.Trim <> "", Mid(J200114, 5, 2).Replace("'", "''"), "") & "'"
                             '-- 介護保険事業名
                             If wNendoW.Trim <> "" And J200114.Trim <> "" Then
-                                SQL += ", '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200114.Trim & "'") & "'"
+                                SQL += ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200114.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SQL += ",''"
                             End If
@@ -1738,13 +1738,13 @@ Partial Public Class FPDCLASSjH30
                             SQL += "," & Val(wJ2013(32))
                             SQL += "," & Val(wJ2013(33))
                             SQL += "," & Val(wJ2013(34))
-                            SQL += ", '" & wJ2013(35) & "'"
-                            SQL += ",'" & If(J200115.Trim <> "", J200115.Substring(0, 2), "") & "'"
-                            SQL += ",'" & If(J200115.Trim <> "", J200115.Substring(2, 2), "") & "'"
-                            SQL += ",'" & If(J200115.Trim <> "", J200115.Substring(4, 2), "") & "'"
+                            SQL += ", '" & Replace(wJ2013(35), "'", "''") & "'"
+                            SQL += ",'" & If(J200115.Trim <> "", Mid(J200115, 1, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J200115.Trim <> "", Mid(J200115, 3, 2).Replace("'", "''"), "") & "'"
+                            SQL += ",'" & If(J200115.Trim <> "", Mid(J200115, 5, 2).Replace("'", "''"), "") & "'"
                             '-- 介護保険事業名
                             If wNendoW.Trim <> "" And J200115.Trim <> "" Then
-                                SQL += ", '" & Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200115.Trim & "'") & "'"
+                                SQL += ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNendo & "' AND 区分=2 AND CD='" & J200115.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SQL += ",''"
                             End If

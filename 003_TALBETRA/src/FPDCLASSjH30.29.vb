@@ -143,13 +143,13 @@ Partial Public Class FPDCLASSjH30
                     ' form is used to look up a name, and the third number is scaled down by
                     ' 100000. Slots 1 to 8 start at columns 21, 28, 35, 42, 49, 56, 63 and 70.
                     SQLSTR = SQLSTR + ",J300101 = '" & SqlLiteral(JISYFDW2(21, i)) & "'"
-                    ' A non-blank code must be at least six characters. The parts are cut from the
+                    ' The parts of a non-blank code are cut from the
                     ' untrimmed value at positions 0, 2 and 4, so "123456" gives "12", "34" and
-                    ' "56". A shorter code makes Substring throw and fails the whole call. A
+                    ' "56". A shorter code gives shorter or empty parts. A
                     ' leading space shifts every part by one.
-                    SQLSTR = SQLSTR + ",J300201 = '" & SqlLiteral(If(J300101.Trim <> "", J300101.Substring(0, 2), "")) & "'"
-                    SQLSTR = SQLSTR + ",J300301 = '" & SqlLiteral(If(J300101.Trim <> "", J300101.Substring(2, 2), "")) & "'"
-                    SQLSTR = SQLSTR + ",J300401 = '" & SqlLiteral(If(J300101.Trim <> "", J300101.Substring(4, 2), "")) & "'"
+                    SQLSTR = SQLSTR + ",J300201 = '" & SqlLiteral(If(J300101.Trim <> "", Mid(J300101, 1, 2), "")) & "'"
+                    SQLSTR = SQLSTR + ",J300301 = '" & SqlLiteral(If(J300101.Trim <> "", Mid(J300101, 3, 2), "")) & "'"
+                    SQLSTR = SQLSTR + ",J300401 = '" & SqlLiteral(If(J300101.Trim <> "", Mid(J300101, 5, 2), "")) & "'"
                     ' nendo01 always holds at least four digits plus "0101", so this test turns on
                     ' the code alone. A blank code stores an empty name without calling Refer.
                     If nendo01.Trim <> "" And J300101.Trim <> "" Then
@@ -171,9 +171,9 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR = SQLSTR + ",J304801 = " & Val(JISYFDW2(27, i))
 
                     SQLSTR = SQLSTR + ",J300102 = '" & SqlLiteral(JISYFDW2(28, i)) & "'"
-                    SQLSTR = SQLSTR + ",J300202 = '" & SqlLiteral(If(J300102.Trim <> "", J300102.Substring(0, 2), "")) & "'"
-                    SQLSTR = SQLSTR + ",J300302 = '" & SqlLiteral(If(J300102.Trim <> "", J300102.Substring(2, 2), "")) & "'"
-                    SQLSTR = SQLSTR + ",J300402 = '" & SqlLiteral(If(J300102.Trim <> "", J300102.Substring(4, 2), "")) & "'"
+                    SQLSTR = SQLSTR + ",J300202 = '" & SqlLiteral(If(J300102.Trim <> "", Mid(J300102, 1, 2), "")) & "'"
+                    SQLSTR = SQLSTR + ",J300302 = '" & SqlLiteral(If(J300102.Trim <> "", Mid(J300102, 3, 2), "")) & "'"
+                    SQLSTR = SQLSTR + ",J300402 = '" & SqlLiteral(If(J300102.Trim <> "", Mid(J300102, 5, 2), "")) & "'"
                     If nendo01.Trim <> "" And J300102.Trim <> "" Then
                         SQLSTR = SQLSTR + ",J304002 = '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & SqlLiteral(J300102.Trim) & "'")) & "'"
                     Else
@@ -187,9 +187,9 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR = SQLSTR + ",J304802 = " & Val(JISYFDW2(34, i))
 
                     SQLSTR = SQLSTR + ",J300103 = '" & SqlLiteral(JISYFDW2(35, i)) & "'"
-                    SQLSTR = SQLSTR + ",J300203 = '" & SqlLiteral(If(J300103.Trim <> "", J300103.Substring(0, 2), "")) & "'"
-                    SQLSTR = SQLSTR + ",J300303 = '" & SqlLiteral(If(J300103.Trim <> "", J300103.Substring(2, 2), "")) & "'"
-                    SQLSTR = SQLSTR + ",J300403 = '" & SqlLiteral(If(J300103.Trim <> "", J300103.Substring(4, 2), "")) & "'"
+                    SQLSTR = SQLSTR + ",J300203 = '" & SqlLiteral(If(J300103.Trim <> "", Mid(J300103, 1, 2), "")) & "'"
+                    SQLSTR = SQLSTR + ",J300303 = '" & SqlLiteral(If(J300103.Trim <> "", Mid(J300103, 3, 2), "")) & "'"
+                    SQLSTR = SQLSTR + ",J300403 = '" & SqlLiteral(If(J300103.Trim <> "", Mid(J300103, 5, 2), "")) & "'"
                     If nendo01.Trim <> "" And J300103.Trim <> "" Then
                         SQLSTR = SQLSTR + ",J304003 = '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & SqlLiteral(J300103.Trim) & "'")) & "'"
                     Else
@@ -203,9 +203,9 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR = SQLSTR + ",J304803 = " & Val(JISYFDW2(41, i))
 
                     SQLSTR = SQLSTR + ",J300104 = '" & SqlLiteral(JISYFDW2(42, i)) & "'"
-                    SQLSTR = SQLSTR + ",J300204 = '" & SqlLiteral(If(J300104.Trim <> "", J300104.Substring(0, 2), "")) & "'"
-                    SQLSTR = SQLSTR + ",J300304 = '" & SqlLiteral(If(J300104.Trim <> "", J300104.Substring(2, 2), "")) & "'"
-                    SQLSTR = SQLSTR + ",J300404 = '" & SqlLiteral(If(J300104.Trim <> "", J300104.Substring(4, 2), "")) & "'"
+                    SQLSTR = SQLSTR + ",J300204 = '" & SqlLiteral(If(J300104.Trim <> "", Mid(J300104, 1, 2), "")) & "'"
+                    SQLSTR = SQLSTR + ",J300304 = '" & SqlLiteral(If(J300104.Trim <> "", Mid(J300104, 3, 2), "")) & "'"
+                    SQLSTR = SQLSTR + ",J300404 = '" & SqlLiteral(If(J300104.Trim <> "", Mid(J300104, 5, 2), "")) & "'"
                     If nendo01.Trim <> "" And J300104.Trim <> "" Then
                         SQLSTR = SQLSTR + ",J304004 = '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & SqlLiteral(J300104.Trim) & "'")) & "'"
                     Else
@@ -219,9 +219,9 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR = SQLSTR + ",J304804 = " & Val(JISYFDW2(48, i))
 
                     SQLSTR = SQLSTR + ",J300105 = '" & SqlLiteral(JISYFDW2(49, i)) & "'"
-                    SQLSTR = SQLSTR + ",J300205 = '" & SqlLiteral(If(J300105.Trim <> "", J300105.Substring(0, 2), "")) & "'"
-                    SQLSTR = SQLSTR + ",J300305 = '" & SqlLiteral(If(J300105.Trim <> "", J300105.Substring(2, 2), "")) & "'"
-                    SQLSTR = SQLSTR + ",J300405 = '" & SqlLiteral(If(J300105.Trim <> "", J300105.Substring(4, 2), "")) & "'"
+                    SQLSTR = SQLSTR + ",J300205 = '" & SqlLiteral(If(J300105.Trim <> "", Mid(J300105, 1, 2), "")) & "'"
+                    SQLSTR = SQLSTR + ",J300305 = '" & SqlLiteral(If(J300105.Trim <> "", Mid(J300105, 3, 2), "")) & "'"
+                    SQLSTR = SQLSTR + ",J300405 = '" & SqlLiteral(If(J300105.Trim <> "", Mid(J300105, 5, 2), "")) & "'"
                     If nendo01.Trim <> "" And J300105.Trim <> "" Then
                         SQLSTR = SQLSTR + ",J304005 = '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & SqlLiteral(J300105.Trim) & "'")) & "'"
                     Else
@@ -235,9 +235,9 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR = SQLSTR + ",J304805 = " & Val(JISYFDW2(55, i))
 
                     SQLSTR = SQLSTR + ",J300106 = '" & SqlLiteral(JISYFDW2(56, i)) & "'"
-                    SQLSTR = SQLSTR + ",J300206 = '" & SqlLiteral(If(J300106.Trim <> "", J300106.Substring(0, 2), "")) & "'"
-                    SQLSTR = SQLSTR + ",J300306 = '" & SqlLiteral(If(J300106.Trim <> "", J300106.Substring(2, 2), "")) & "'"
-                    SQLSTR = SQLSTR + ",J300406 = '" & SqlLiteral(If(J300106.Trim <> "", J300106.Substring(4, 2), "")) & "'"
+                    SQLSTR = SQLSTR + ",J300206 = '" & SqlLiteral(If(J300106.Trim <> "", Mid(J300106, 1, 2), "")) & "'"
+                    SQLSTR = SQLSTR + ",J300306 = '" & SqlLiteral(If(J300106.Trim <> "", Mid(J300106, 3, 2), "")) & "'"
+                    SQLSTR = SQLSTR + ",J300406 = '" & SqlLiteral(If(J300106.Trim <> "", Mid(J300106, 5, 2), "")) & "'"
                     If nendo01.Trim <> "" And J300106.Trim <> "" Then
                         SQLSTR = SQLSTR + ",J304006 = '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & SqlLiteral(J300106.Trim) & "'")) & "'"
                     Else
@@ -251,9 +251,9 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR = SQLSTR + ",J304806 = " & Val(JISYFDW2(62, i))
 
                     SQLSTR = SQLSTR + ",J300107 = '" & SqlLiteral(JISYFDW2(63, i)) & "'"
-                    SQLSTR = SQLSTR + ",J300207 = '" & SqlLiteral(If(J300107.Trim <> "", J300107.Substring(0, 2), "")) & "'"
-                    SQLSTR = SQLSTR + ",J300307 = '" & SqlLiteral(If(J300107.Trim <> "", J300107.Substring(2, 2), "")) & "'"
-                    SQLSTR = SQLSTR + ",J300407 = '" & SqlLiteral(If(J300107.Trim <> "", J300107.Substring(4, 2), "")) & "'"
+                    SQLSTR = SQLSTR + ",J300207 = '" & SqlLiteral(If(J300107.Trim <> "", Mid(J300107, 1, 2), "")) & "'"
+                    SQLSTR = SQLSTR + ",J300307 = '" & SqlLiteral(If(J300107.Trim <> "", Mid(J300107, 3, 2), "")) & "'"
+                    SQLSTR = SQLSTR + ",J300407 = '" & SqlLiteral(If(J300107.Trim <> "", Mid(J300107, 5, 2), "")) & "'"
                     If nendo01.Trim <> "" And J300107.Trim <> "" Then
                         SQLSTR = SQLSTR + ",J304007 = '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & SqlLiteral(J300107.Trim) & "'")) & "'"
                     Else
@@ -267,9 +267,9 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR = SQLSTR + ",J304807 = " & Val(JISYFDW2(69, i))
 
                     SQLSTR = SQLSTR + ",J300108 = '" & SqlLiteral(JISYFDW2(70, i)) & "'"
-                    SQLSTR = SQLSTR + ",J300208 = '" & SqlLiteral(If(J300108.Trim <> "", J300108.Substring(0, 2), "")) & "'"
-                    SQLSTR = SQLSTR + ",J300308 = '" & SqlLiteral(If(J300108.Trim <> "", J300108.Substring(2, 2), "")) & "'"
-                    SQLSTR = SQLSTR + ",J300408 = '" & SqlLiteral(If(J300108.Trim <> "", J300108.Substring(4, 2), "")) & "'"
+                    SQLSTR = SQLSTR + ",J300208 = '" & SqlLiteral(If(J300108.Trim <> "", Mid(J300108, 1, 2), "")) & "'"
+                    SQLSTR = SQLSTR + ",J300308 = '" & SqlLiteral(If(J300108.Trim <> "", Mid(J300108, 3, 2), "")) & "'"
+                    SQLSTR = SQLSTR + ",J300408 = '" & SqlLiteral(If(J300108.Trim <> "", Mid(J300108, 5, 2), "")) & "'"
                     If nendo01.Trim <> "" And J300108.Trim <> "" Then
                         SQLSTR = SQLSTR + ",J304008 = '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & SqlLiteral(J300108.Trim) & "'")) & "'"
                     Else
@@ -285,9 +285,9 @@ Partial Public Class FPDCLASSjH30
                     ' The ninth slot's code is taken directly from DATA(0), which is the same
                     ' value as J300109.
                     SQLSTR = SQLSTR + ",J300109 = '" & SqlLiteral(DATA(0)) & "'"
-                    SQLSTR = SQLSTR + ",J300209 = '" & SqlLiteral(If(J300109.Trim <> "", J300109.Substring(0, 2), "")) & "'"
-                    SQLSTR = SQLSTR + ",J300309 = '" & SqlLiteral(If(J300109.Trim <> "", J300109.Substring(2, 2), "")) & "'"
-                    SQLSTR = SQLSTR + ",J300409 = '" & SqlLiteral(If(J300109.Trim <> "", J300109.Substring(4, 2), "")) & "'"
+                    SQLSTR = SQLSTR + ",J300209 = '" & SqlLiteral(If(J300109.Trim <> "", Mid(J300109, 1, 2), "")) & "'"
+                    SQLSTR = SQLSTR + ",J300309 = '" & SqlLiteral(If(J300109.Trim <> "", Mid(J300109, 3, 2), "")) & "'"
+                    SQLSTR = SQLSTR + ",J300409 = '" & SqlLiteral(If(J300109.Trim <> "", Mid(J300109, 5, 2), "")) & "'"
                     If nendo01.Trim <> "" And J300109.Trim <> "" Then
                         SQLSTR = SQLSTR + ",J304009 = '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & SqlLiteral(J300109.Trim) & "'")) & "'"
                     Else
@@ -318,9 +318,9 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR = SQLSTR + ",J4031 = " & Val(DATA(20))
 
                     SQLSTR = SQLSTR + ",J400101 = '" & SqlLiteral(DATA(21)) & "'"
-                    SQLSTR = SQLSTR + ",J400201 = '" & SqlLiteral(If(J400101.Trim <> "", J400101.Substring(0, 2), "")) & "'"
-                    SQLSTR = SQLSTR + ",J400301 = '" & SqlLiteral(If(J400101.Trim <> "", J400101.Substring(2, 2), "")) & "'"
-                    SQLSTR = SQLSTR + ",J400401 = '" & SqlLiteral(If(J400101.Trim <> "", J400101.Substring(4, 2), "")) & "'"
+                    SQLSTR = SQLSTR + ",J400201 = '" & SqlLiteral(If(J400101.Trim <> "", Mid(J400101, 1, 2), "")) & "'"
+                    SQLSTR = SQLSTR + ",J400301 = '" & SqlLiteral(If(J400101.Trim <> "", Mid(J400101, 3, 2), "")) & "'"
+                    SQLSTR = SQLSTR + ",J400401 = '" & SqlLiteral(If(J400101.Trim <> "", Mid(J400101, 5, 2), "")) & "'"
                     If nendo01.Trim <> "" And J400101.Trim <> "" Then
                         SQLSTR = SQLSTR + ",J404001 = '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & SqlLiteral(J400101.Trim) & "'")) & "'"
                     Else
@@ -334,9 +334,9 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR = SQLSTR + ",J404801 = " & Val(DATA(27))
 
                     SQLSTR = SQLSTR + ",J400102 = '" & SqlLiteral(DATA(28)) & "'"
-                    SQLSTR = SQLSTR + ",J400202 = '" & SqlLiteral(If(J400102.Trim <> "", J400102.Substring(0, 2), "")) & "'"
-                    SQLSTR = SQLSTR + ",J400302 = '" & SqlLiteral(If(J400102.Trim <> "", J400102.Substring(2, 2), "")) & "'"
-                    SQLSTR = SQLSTR + ",J400402 = '" & SqlLiteral(If(J400102.Trim <> "", J400102.Substring(4, 2), "")) & "'"
+                    SQLSTR = SQLSTR + ",J400202 = '" & SqlLiteral(If(J400102.Trim <> "", Mid(J400102, 1, 2), "")) & "'"
+                    SQLSTR = SQLSTR + ",J400302 = '" & SqlLiteral(If(J400102.Trim <> "", Mid(J400102, 3, 2), "")) & "'"
+                    SQLSTR = SQLSTR + ",J400402 = '" & SqlLiteral(If(J400102.Trim <> "", Mid(J400102, 5, 2), "")) & "'"
                     If nendo01.Trim <> "" And J400102.Trim <> "" Then
                         SQLSTR = SQLSTR + ",J404002 = '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & SqlLiteral(J400102.Trim) & "'")) & "'"
                     Else
@@ -350,9 +350,9 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR = SQLSTR + ",J404802 = " & Val(DATA(34))
 
                     SQLSTR = SQLSTR + ",J400103 = '" & SqlLiteral(DATA(35)) & "'"
-                    SQLSTR = SQLSTR + ",J400203 = '" & SqlLiteral(If(J400103.Trim <> "", J400103.Substring(0, 2), "")) & "'"
-                    SQLSTR = SQLSTR + ",J400303 = '" & SqlLiteral(If(J400103.Trim <> "", J400103.Substring(2, 2), "")) & "'"
-                    SQLSTR = SQLSTR + ",J400403 = '" & SqlLiteral(If(J400103.Trim <> "", J400103.Substring(4, 2), "")) & "'"
+                    SQLSTR = SQLSTR + ",J400203 = '" & SqlLiteral(If(J400103.Trim <> "", Mid(J400103, 1, 2), "")) & "'"
+                    SQLSTR = SQLSTR + ",J400303 = '" & SqlLiteral(If(J400103.Trim <> "", Mid(J400103, 3, 2), "")) & "'"
+                    SQLSTR = SQLSTR + ",J400403 = '" & SqlLiteral(If(J400103.Trim <> "", Mid(J400103, 5, 2), "")) & "'"
                     If nendo01.Trim <> "" And J400103.Trim <> "" Then
                         SQLSTR = SQLSTR + ",J404003 = '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & SqlLiteral(J400103.Trim) & "'")) & "'"
                     Else
@@ -366,9 +366,9 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR = SQLSTR + ",J404803 = " & Val(DATA(41))
 
                     SQLSTR = SQLSTR + ",J400104 = '" & SqlLiteral(DATA(42)) & "'"
-                    SQLSTR = SQLSTR + ",J400204 = '" & SqlLiteral(If(J400104.Trim <> "", J400104.Substring(0, 2), "")) & "'"
-                    SQLSTR = SQLSTR + ",J400304 = '" & SqlLiteral(If(J400104.Trim <> "", J400104.Substring(2, 2), "")) & "'"
-                    SQLSTR = SQLSTR + ",J400404 = '" & SqlLiteral(If(J400104.Trim <> "", J400104.Substring(4, 2), "")) & "'"
+                    SQLSTR = SQLSTR + ",J400204 = '" & SqlLiteral(If(J400104.Trim <> "", Mid(J400104, 1, 2), "")) & "'"
+                    SQLSTR = SQLSTR + ",J400304 = '" & SqlLiteral(If(J400104.Trim <> "", Mid(J400104, 3, 2), "")) & "'"
+                    SQLSTR = SQLSTR + ",J400404 = '" & SqlLiteral(If(J400104.Trim <> "", Mid(J400104, 5, 2), "")) & "'"
                     If nendo01.Trim <> "" And J400104.Trim <> "" Then
                         SQLSTR = SQLSTR + ",J404004 = '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & SqlLiteral(J400104.Trim) & "'")) & "'"
                     Else
@@ -382,9 +382,9 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR = SQLSTR + ",J404804 = " & Val(DATA(48))
 
                     SQLSTR = SQLSTR + ",J400105 = '" & SqlLiteral(DATA(49)) & "'"
-                    SQLSTR = SQLSTR + ",J400205 = '" & SqlLiteral(If(J400105.Trim <> "", J400105.Substring(0, 2), "")) & "'"
-                    SQLSTR = SQLSTR + ",J400305 = '" & SqlLiteral(If(J400105.Trim <> "", J400105.Substring(2, 2), "")) & "'"
-                    SQLSTR = SQLSTR + ",J400405 = '" & SqlLiteral(If(J400105.Trim <> "", J400105.Substring(4, 2), "")) & "'"
+                    SQLSTR = SQLSTR + ",J400205 = '" & SqlLiteral(If(J400105.Trim <> "", Mid(J400105, 1, 2), "")) & "'"
+                    SQLSTR = SQLSTR + ",J400305 = '" & SqlLiteral(If(J400105.Trim <> "", Mid(J400105, 3, 2), "")) & "'"
+                    SQLSTR = SQLSTR + ",J400405 = '" & SqlLiteral(If(J400105.Trim <> "", Mid(J400105, 5, 2), "")) & "'"
                     If nendo01.Trim <> "" And J400105.Trim <> "" Then
                         SQLSTR = SQLSTR + ",J404005 = '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & SqlLiteral(J400105.Trim) & "'")) & "'"
                     Else
@@ -398,9 +398,9 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR = SQLSTR + ",J404805 = " & Val(DATA(55))
 
                     SQLSTR = SQLSTR + ",J400106 = '" & SqlLiteral(DATA(56)) & "'"
-                    SQLSTR = SQLSTR + ",J400206 = '" & SqlLiteral(If(J400106.Trim <> "", J400106.Substring(0, 2), "")) & "'"
-                    SQLSTR = SQLSTR + ",J400306 = '" & SqlLiteral(If(J400106.Trim <> "", J400106.Substring(2, 2), "")) & "'"
-                    SQLSTR = SQLSTR + ",J400406 = '" & SqlLiteral(If(J400106.Trim <> "", J400106.Substring(4, 2), "")) & "'"
+                    SQLSTR = SQLSTR + ",J400206 = '" & SqlLiteral(If(J400106.Trim <> "", Mid(J400106, 1, 2), "")) & "'"
+                    SQLSTR = SQLSTR + ",J400306 = '" & SqlLiteral(If(J400106.Trim <> "", Mid(J400106, 3, 2), "")) & "'"
+                    SQLSTR = SQLSTR + ",J400406 = '" & SqlLiteral(If(J400106.Trim <> "", Mid(J400106, 5, 2), "")) & "'"
                     If nendo01.Trim <> "" And J400106.Trim <> "" Then
                         SQLSTR = SQLSTR + ",J404006 = '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & SqlLiteral(J400106.Trim) & "'")) & "'"
                     Else
@@ -414,9 +414,9 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR = SQLSTR + ",J404806 = " & Val(DATA(62))
 
                     SQLSTR = SQLSTR + ",J400107 = '" & SqlLiteral(DATA(63)) & "'"
-                    SQLSTR = SQLSTR + ",J400207 = '" & SqlLiteral(If(J400107.Trim <> "", J400107.Substring(0, 2), "")) & "'"
-                    SQLSTR = SQLSTR + ",J400307 = '" & SqlLiteral(If(J400107.Trim <> "", J400107.Substring(2, 2), "")) & "'"
-                    SQLSTR = SQLSTR + ",J400407 = '" & SqlLiteral(If(J400107.Trim <> "", J400107.Substring(4, 2), "")) & "'"
+                    SQLSTR = SQLSTR + ",J400207 = '" & SqlLiteral(If(J400107.Trim <> "", Mid(J400107, 1, 2), "")) & "'"
+                    SQLSTR = SQLSTR + ",J400307 = '" & SqlLiteral(If(J400107.Trim <> "", Mid(J400107, 3, 2), "")) & "'"
+                    SQLSTR = SQLSTR + ",J400407 = '" & SqlLiteral(If(J400107.Trim <> "", Mid(J400107, 5, 2), "")) & "'"
                     If nendo01.Trim <> "" And J400107.Trim <> "" Then
                         SQLSTR = SQLSTR + ",J404007 = '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & SqlLiteral(J400107.Trim) & "'")) & "'"
                     Else
@@ -430,9 +430,9 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR = SQLSTR + ",J404807 = " & Val(DATA(69))
 
                     SQLSTR = SQLSTR + ",J400108 = '" & SqlLiteral(DATA1(0)) & "'"
-                    SQLSTR = SQLSTR + ",J400208 = '" & SqlLiteral(If(J400108.Trim <> "", J400108.Substring(0, 2), "")) & "'"
-                    SQLSTR = SQLSTR + ",J400308 = '" & SqlLiteral(If(J400108.Trim <> "", J400108.Substring(2, 2), "")) & "'"
-                    SQLSTR = SQLSTR + ",J400408 = '" & SqlLiteral(If(J400108.Trim <> "", J400108.Substring(4, 2), "")) & "'"
+                    SQLSTR = SQLSTR + ",J400208 = '" & SqlLiteral(If(J400108.Trim <> "", Mid(J400108, 1, 2), "")) & "'"
+                    SQLSTR = SQLSTR + ",J400308 = '" & SqlLiteral(If(J400108.Trim <> "", Mid(J400108, 3, 2), "")) & "'"
+                    SQLSTR = SQLSTR + ",J400408 = '" & SqlLiteral(If(J400108.Trim <> "", Mid(J400108, 5, 2), "")) & "'"
                     If nendo01.Trim <> "" And J400108.Trim <> "" Then
                         SQLSTR = SQLSTR + ",J404008 = '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & SqlLiteral(J400108.Trim) & "'")) & "'"
                     Else
@@ -446,9 +446,9 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR = SQLSTR + ",J404808 = " & Val(DATA1(6))
 
                     SQLSTR = SQLSTR + ",J400109 = '" & SqlLiteral(DATA1(7)) & "'"
-                    SQLSTR = SQLSTR + ",J400209 = '" & SqlLiteral(If(J400109.Trim <> "", J400109.Substring(0, 2), "")) & "'"
-                    SQLSTR = SQLSTR + ",J400309 = '" & SqlLiteral(If(J400109.Trim <> "", J400109.Substring(2, 2), "")) & "'"
-                    SQLSTR = SQLSTR + ",J400409 = '" & SqlLiteral(If(J400109.Trim <> "", J400109.Substring(4, 2), "")) & "'"
+                    SQLSTR = SQLSTR + ",J400209 = '" & SqlLiteral(If(J400109.Trim <> "", Mid(J400109, 1, 2), "")) & "'"
+                    SQLSTR = SQLSTR + ",J400309 = '" & SqlLiteral(If(J400109.Trim <> "", Mid(J400109, 3, 2), "")) & "'"
+                    SQLSTR = SQLSTR + ",J400409 = '" & SqlLiteral(If(J400109.Trim <> "", Mid(J400109, 5, 2), "")) & "'"
                     If nendo01.Trim <> "" And J400109.Trim <> "" Then
                         SQLSTR = SQLSTR + ",J404009 = '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & SqlLiteral(J400109.Trim) & "'")) & "'"
                     Else
@@ -771,9 +771,9 @@ Partial Public Class FPDCLASSjH30
                         SQLSTR = SQLSTR + "," & Val(JISYFDW2(19, i))
                         SQLSTR = SQLSTR + "," & Val(JISYFDW2(20, i))
                         SQLSTR = SQLSTR + ", '" & SqlLiteral(JISYFDW2(21, i)) & "'"
-                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J300101.Trim <> "", J300101.Substring(0, 2), "")) & "'"
-                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J300101.Trim <> "", J300101.Substring(2, 2), "")) & "'"
-                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J300101.Trim <> "", J300101.Substring(4, 2), "")) & "'"
+                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J300101.Trim <> "", Mid(J300101, 1, 2), "")) & "'"
+                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J300101.Trim <> "", Mid(J300101, 3, 2), "")) & "'"
+                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J300101.Trim <> "", Mid(J300101, 5, 2), "")) & "'"
                         If nendo01.Trim <> "" And J300101.Trim <> "" Then
                             ' The name lookup repeats the one in the UPDATE. A row that is
                             ' inserted gets the name from this second call.
@@ -788,9 +788,9 @@ Partial Public Class FPDCLASSjH30
                         SQLSTR = SQLSTR + "," & Val(JISYFDW2(26, i))
                         SQLSTR = SQLSTR + "," & Val(JISYFDW2(27, i))
                         SQLSTR = SQLSTR + ", '" & SqlLiteral(JISYFDW2(28, i)) & "'"
-                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J300102.Trim <> "", J300102.Substring(0, 2), "")) & "'"
-                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J300102.Trim <> "", J300102.Substring(2, 2), "")) & "'"
-                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J300102.Trim <> "", J300102.Substring(4, 2), "")) & "'"
+                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J300102.Trim <> "", Mid(J300102, 1, 2), "")) & "'"
+                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J300102.Trim <> "", Mid(J300102, 3, 2), "")) & "'"
+                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J300102.Trim <> "", Mid(J300102, 5, 2), "")) & "'"
                         If nendo01.Trim <> "" And J300102.Trim <> "" Then
                             SQLSTR = SQLSTR + ", '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & SqlLiteral(J300102.Trim) & "'")) & "'"
                         Else
@@ -803,9 +803,9 @@ Partial Public Class FPDCLASSjH30
                         SQLSTR = SQLSTR + "," & Val(JISYFDW2(33, i))
                         SQLSTR = SQLSTR + "," & Val(JISYFDW2(34, i))
                         SQLSTR = SQLSTR + ", '" & SqlLiteral(JISYFDW2(35, i)) & "'"
-                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J300103.Trim <> "", J300103.Substring(0, 2), "")) & "'"
-                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J300103.Trim <> "", J300103.Substring(2, 2), "")) & "'"
-                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J300103.Trim <> "", J300103.Substring(4, 2), "")) & "'"
+                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J300103.Trim <> "", Mid(J300103, 1, 2), "")) & "'"
+                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J300103.Trim <> "", Mid(J300103, 3, 2), "")) & "'"
+                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J300103.Trim <> "", Mid(J300103, 5, 2), "")) & "'"
                         If nendo01.Trim <> "" And J300103.Trim <> "" Then
                             SQLSTR = SQLSTR + ", '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & SqlLiteral(J300103.Trim) & "'")) & "'"
                         Else
@@ -818,9 +818,9 @@ Partial Public Class FPDCLASSjH30
                         SQLSTR = SQLSTR + "," & Val(JISYFDW2(40, i))
                         SQLSTR = SQLSTR + "," & Val(JISYFDW2(41, i))
                         SQLSTR = SQLSTR + ", '" & SqlLiteral(JISYFDW2(42, i)) & "'"
-                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J300104.Trim <> "", J300104.Substring(0, 2), "")) & "'"
-                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J300104.Trim <> "", J300104.Substring(2, 2), "")) & "'"
-                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J300104.Trim <> "", J300104.Substring(4, 2), "")) & "'"
+                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J300104.Trim <> "", Mid(J300104, 1, 2), "")) & "'"
+                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J300104.Trim <> "", Mid(J300104, 3, 2), "")) & "'"
+                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J300104.Trim <> "", Mid(J300104, 5, 2), "")) & "'"
                         If nendo01.Trim <> "" And J300104.Trim <> "" Then
                             SQLSTR = SQLSTR + ", '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & SqlLiteral(J300104.Trim) & "'")) & "'"
                         Else
@@ -833,9 +833,9 @@ Partial Public Class FPDCLASSjH30
                         SQLSTR = SQLSTR + "," & Val(JISYFDW2(47, i))
                         SQLSTR = SQLSTR + "," & Val(JISYFDW2(48, i))
                         SQLSTR = SQLSTR + ", '" & SqlLiteral(JISYFDW2(49, i)) & "'"
-                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J300105.Trim <> "", J300105.Substring(0, 2), "")) & "'"
-                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J300105.Trim <> "", J300105.Substring(2, 2), "")) & "'"
-                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J300105.Trim <> "", J300105.Substring(4, 2), "")) & "'"
+                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J300105.Trim <> "", Mid(J300105, 1, 2), "")) & "'"
+                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J300105.Trim <> "", Mid(J300105, 3, 2), "")) & "'"
+                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J300105.Trim <> "", Mid(J300105, 5, 2), "")) & "'"
                         If nendo01.Trim <> "" And J300105.Trim <> "" Then
                             SQLSTR = SQLSTR + ", '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & SqlLiteral(J300105.Trim) & "'")) & "'"
                         Else
@@ -848,9 +848,9 @@ Partial Public Class FPDCLASSjH30
                         SQLSTR = SQLSTR + "," & Val(JISYFDW2(54, i))
                         SQLSTR = SQLSTR + "," & Val(JISYFDW2(55, i))
                         SQLSTR = SQLSTR + ", '" & SqlLiteral(JISYFDW2(56, i)) & "'"
-                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J300106.Trim <> "", J300106.Substring(0, 2), "")) & "'"
-                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J300106.Trim <> "", J300106.Substring(2, 2), "")) & "'"
-                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J300106.Trim <> "", J300106.Substring(4, 2), "")) & "'"
+                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J300106.Trim <> "", Mid(J300106, 1, 2), "")) & "'"
+                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J300106.Trim <> "", Mid(J300106, 3, 2), "")) & "'"
+                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J300106.Trim <> "", Mid(J300106, 5, 2), "")) & "'"
                         If nendo01.Trim <> "" And J300106.Trim <> "" Then
                             SQLSTR = SQLSTR + ", '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & SqlLiteral(J300106.Trim) & "'")) & "'"
                         Else
@@ -863,9 +863,9 @@ Partial Public Class FPDCLASSjH30
                         SQLSTR = SQLSTR + "," & Val(JISYFDW2(61, i))
                         SQLSTR = SQLSTR + "," & Val(JISYFDW2(62, i))
                         SQLSTR = SQLSTR + ", '" & SqlLiteral(JISYFDW2(63, i)) & "'"
-                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J300107.Trim <> "", J300107.Substring(0, 2), "")) & "'"
-                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J300107.Trim <> "", J300107.Substring(2, 2), "")) & "'"
-                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J300107.Trim <> "", J300107.Substring(4, 2), "")) & "'"
+                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J300107.Trim <> "", Mid(J300107, 1, 2), "")) & "'"
+                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J300107.Trim <> "", Mid(J300107, 3, 2), "")) & "'"
+                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J300107.Trim <> "", Mid(J300107, 5, 2), "")) & "'"
                         If nendo01.Trim <> "" And J300107.Trim <> "" Then
                             SQLSTR = SQLSTR + ", '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & SqlLiteral(J300107.Trim) & "'")) & "'"
                         Else
@@ -878,9 +878,9 @@ Partial Public Class FPDCLASSjH30
                         SQLSTR = SQLSTR + "," & Val(JISYFDW2(68, i))
                         SQLSTR = SQLSTR + "," & Val(JISYFDW2(69, i))
                         SQLSTR = SQLSTR + ", '" & SqlLiteral(JISYFDW2(70, i)) & "'"
-                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J300108.Trim <> "", J300108.Substring(0, 2), "")) & "'"
-                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J300108.Trim <> "", J300108.Substring(2, 2), "")) & "'"
-                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J300108.Trim <> "", J300108.Substring(4, 2), "")) & "'"
+                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J300108.Trim <> "", Mid(J300108, 1, 2), "")) & "'"
+                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J300108.Trim <> "", Mid(J300108, 3, 2), "")) & "'"
+                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J300108.Trim <> "", Mid(J300108, 5, 2), "")) & "'"
                         If nendo01.Trim <> "" And J300108.Trim <> "" Then
                             SQLSTR = SQLSTR + ", '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & SqlLiteral(J300108.Trim) & "'")) & "'"
                         Else
@@ -893,9 +893,9 @@ Partial Public Class FPDCLASSjH30
                         SQLSTR = SQLSTR + "," & Val(JISYFDW2(75, i))
                         SQLSTR = SQLSTR + "," & Val(JISYFDW2(76, i))
                         SQLSTR = SQLSTR + ", '" & SqlLiteral(DATA(0)) & "'"
-                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J300109.Trim <> "", J300109.Substring(0, 2), "")) & "'"
-                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J300109.Trim <> "", J300109.Substring(2, 2), "")) & "'"
-                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J300109.Trim <> "", J300109.Substring(4, 2), "")) & "'"
+                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J300109.Trim <> "", Mid(J300109, 1, 2), "")) & "'"
+                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J300109.Trim <> "", Mid(J300109, 3, 2), "")) & "'"
+                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J300109.Trim <> "", Mid(J300109, 5, 2), "")) & "'"
                         If nendo01.Trim <> "" And J300109.Trim <> "" Then
                             SQLSTR = SQLSTR + ", '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & SqlLiteral(J300109.Trim) & "'")) & "'"
                         Else
@@ -923,9 +923,9 @@ Partial Public Class FPDCLASSjH30
                         SQLSTR = SQLSTR + "," & Val(DATA(19))
                         SQLSTR = SQLSTR + "," & Val(DATA(20))
                         SQLSTR = SQLSTR + ", '" & SqlLiteral(DATA(21)) & "'"
-                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J400101.Trim <> "", J400101.Substring(0, 2), "")) & "'"
-                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J400101.Trim <> "", J400101.Substring(2, 2), "")) & "'"
-                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J400101.Trim <> "", J400101.Substring(4, 2), "")) & "'"
+                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J400101.Trim <> "", Mid(J400101, 1, 2), "")) & "'"
+                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J400101.Trim <> "", Mid(J400101, 3, 2), "")) & "'"
+                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J400101.Trim <> "", Mid(J400101, 5, 2), "")) & "'"
                         If nendo01.Trim <> "" And J400101.Trim <> "" Then
                             SQLSTR = SQLSTR + ", '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & SqlLiteral(J400101.Trim) & "'")) & "'"
                         Else
@@ -938,9 +938,9 @@ Partial Public Class FPDCLASSjH30
                         SQLSTR = SQLSTR + "," & Val(DATA(26))
                         SQLSTR = SQLSTR + "," & Val(DATA(27))
                         SQLSTR = SQLSTR + ", '" & SqlLiteral(DATA(28)) & "'"
-                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J400102.Trim <> "", J400102.Substring(0, 2), "")) & "'"
-                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J400102.Trim <> "", J400102.Substring(2, 2), "")) & "'"
-                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J400102.Trim <> "", J400102.Substring(4, 2), "")) & "'"
+                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J400102.Trim <> "", Mid(J400102, 1, 2), "")) & "'"
+                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J400102.Trim <> "", Mid(J400102, 3, 2), "")) & "'"
+                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J400102.Trim <> "", Mid(J400102, 5, 2), "")) & "'"
                         If nendo01.Trim <> "" And J400102.Trim <> "" Then
                             SQLSTR = SQLSTR + ", '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & SqlLiteral(J400102.Trim) & "'")) & "'"
                         Else
@@ -953,9 +953,9 @@ Partial Public Class FPDCLASSjH30
                         SQLSTR = SQLSTR + "," & Val(DATA(33))
                         SQLSTR = SQLSTR + "," & Val(DATA(34))
                         SQLSTR = SQLSTR + ", '" & SqlLiteral(DATA(35)) & "'"
-                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J400103.Trim <> "", J400103.Substring(0, 2), "")) & "'"
-                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J400103.Trim <> "", J400103.Substring(2, 2), "")) & "'"
-                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J400103.Trim <> "", J400103.Substring(4, 2), "")) & "'"
+                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J400103.Trim <> "", Mid(J400103, 1, 2), "")) & "'"
+                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J400103.Trim <> "", Mid(J400103, 3, 2), "")) & "'"
+                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J400103.Trim <> "", Mid(J400103, 5, 2), "")) & "'"
                         If nendo01.Trim <> "" And J400103.Trim <> "" Then
                             SQLSTR = SQLSTR + ", '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & SqlLiteral(J400103.Trim) & "'")) & "'"
                         Else
@@ -968,9 +968,9 @@ Partial Public Class FPDCLASSjH30
                         SQLSTR = SQLSTR + "," & Val(DATA(40))
                         SQLSTR = SQLSTR + "," & Val(DATA(41))
                         SQLSTR = SQLSTR + ", '" & SqlLiteral(DATA(42)) & "'"
-                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J400104.Trim <> "", J400104.Substring(0, 2), "")) & "'"
-                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J400104.Trim <> "", J400104.Substring(2, 2), "")) & "'"
-                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J400104.Trim <> "", J400104.Substring(4, 2), "")) & "'"
+                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J400104.Trim <> "", Mid(J400104, 1, 2), "")) & "'"
+                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J400104.Trim <> "", Mid(J400104, 3, 2), "")) & "'"
+                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J400104.Trim <> "", Mid(J400104, 5, 2), "")) & "'"
                         If nendo01.Trim <> "" And J400104.Trim <> "" Then
                             SQLSTR = SQLSTR + ", '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & SqlLiteral(J400104.Trim) & "'")) & "'"
                         Else
@@ -983,9 +983,9 @@ Partial Public Class FPDCLASSjH30
                         SQLSTR = SQLSTR + "," & Val(DATA(47))
                         SQLSTR = SQLSTR + "," & Val(DATA(48))
                         SQLSTR = SQLSTR + ", '" & SqlLiteral(DATA(49)) & "'"
-                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J400105.Trim <> "", J400105.Substring(0, 2), "")) & "'"
-                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J400105.Trim <> "", J400105.Substring(2, 2), "")) & "'"
-                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J400105.Trim <> "", J400105.Substring(4, 2), "")) & "'"
+                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J400105.Trim <> "", Mid(J400105, 1, 2), "")) & "'"
+                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J400105.Trim <> "", Mid(J400105, 3, 2), "")) & "'"
+                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J400105.Trim <> "", Mid(J400105, 5, 2), "")) & "'"
                         If nendo01.Trim <> "" And J400105.Trim <> "" Then
                             SQLSTR = SQLSTR + ", '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & SqlLiteral(J400105.Trim) & "'")) & "'"
                         Else
@@ -998,9 +998,9 @@ Partial Public Class FPDCLASSjH30
                         SQLSTR = SQLSTR + "," & Val(DATA(54))
                         SQLSTR = SQLSTR + "," & Val(DATA(55))
                         SQLSTR = SQLSTR + ", '" & SqlLiteral(DATA(56)) & "'"
-                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J400106.Trim <> "", J400106.Substring(0, 2), "")) & "'"
-                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J400106.Trim <> "", J400106.Substring(2, 2), "")) & "'"
-                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J400106.Trim <> "", J400106.Substring(4, 2), "")) & "'"
+                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J400106.Trim <> "", Mid(J400106, 1, 2), "")) & "'"
+                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J400106.Trim <> "", Mid(J400106, 3, 2), "")) & "'"
+                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J400106.Trim <> "", Mid(J400106, 5, 2), "")) & "'"
                         If nendo01.Trim <> "" And J400106.Trim <> "" Then
                             SQLSTR = SQLSTR + ", '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & SqlLiteral(J400106.Trim) & "'")) & "'"
                         Else
@@ -1013,9 +1013,9 @@ Partial Public Class FPDCLASSjH30
                         SQLSTR = SQLSTR + "," & Val(DATA(61))
                         SQLSTR = SQLSTR + "," & Val(DATA(62))
                         SQLSTR = SQLSTR + ", '" & SqlLiteral(DATA(63)) & "'"
-                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J400107.Trim <> "", J400107.Substring(0, 2), "")) & "'"
-                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J400107.Trim <> "", J400107.Substring(2, 2), "")) & "'"
-                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J400107.Trim <> "", J400107.Substring(4, 2), "")) & "'"
+                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J400107.Trim <> "", Mid(J400107, 1, 2), "")) & "'"
+                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J400107.Trim <> "", Mid(J400107, 3, 2), "")) & "'"
+                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J400107.Trim <> "", Mid(J400107, 5, 2), "")) & "'"
                         If nendo01.Trim <> "" And J400107.Trim <> "" Then
                             SQLSTR = SQLSTR + ", '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & SqlLiteral(J400107.Trim) & "'")) & "'"
                         Else
@@ -1029,9 +1029,9 @@ Partial Public Class FPDCLASSjH30
                         SQLSTR = SQLSTR + "," & Val(DATA(69))
 
                         SQLSTR = SQLSTR + ", '" & SqlLiteral(DATA1(0)) & "'"
-                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J400108.Trim <> "", J400108.Substring(0, 2), "")) & "'"
-                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J400108.Trim <> "", J400108.Substring(2, 2), "")) & "'"
-                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J400108.Trim <> "", J400108.Substring(4, 2), "")) & "'"
+                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J400108.Trim <> "", Mid(J400108, 1, 2), "")) & "'"
+                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J400108.Trim <> "", Mid(J400108, 3, 2), "")) & "'"
+                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J400108.Trim <> "", Mid(J400108, 5, 2), "")) & "'"
                         If nendo01.Trim <> "" And J400108.Trim <> "" Then
                             SQLSTR = SQLSTR + ", '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & SqlLiteral(J400108.Trim) & "'")) & "'"
                         Else
@@ -1044,9 +1044,9 @@ Partial Public Class FPDCLASSjH30
                         SQLSTR = SQLSTR + "," & Val(DATA1(5))
                         SQLSTR = SQLSTR + "," & Val(DATA1(6))
                         SQLSTR = SQLSTR + ", '" & SqlLiteral(DATA1(7)) & "'"
-                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J400109.Trim <> "", J400109.Substring(0, 2), "")) & "'"
-                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J400109.Trim <> "", J400109.Substring(2, 2), "")) & "'"
-                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J400109.Trim <> "", J400109.Substring(4, 2), "")) & "'"
+                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J400109.Trim <> "", Mid(J400109, 1, 2), "")) & "'"
+                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J400109.Trim <> "", Mid(J400109, 3, 2), "")) & "'"
+                        SQLSTR = SQLSTR + ",'" & SqlLiteral(If(J400109.Trim <> "", Mid(J400109, 5, 2), "")) & "'"
                         If nendo01.Trim <> "" And J400109.Trim <> "" Then
                             SQLSTR = SQLSTR + ", '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & SqlLiteral(J400109.Trim) & "'")) & "'"
                         Else

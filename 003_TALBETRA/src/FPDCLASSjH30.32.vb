@@ -138,9 +138,9 @@ Partial Public Class FPDCLASSjH30
 
                         '100
                         sSQL &= ",J100101 = '" & SqlEsc(JISYFDW2(14, j)) & "'"
-                        sSQL &= ",J100201 = '" & SqlEsc(If(h1CD01.Trim <> "", h1CD01.Substring(0, 2), "")) & "'"
-                        sSQL &= ",J100301 = '" & SqlEsc(If(h1CD01.Trim <> "", h1CD01.Substring(2, 2), "")) & "'"
-                        sSQL &= ",J100401 = '" & SqlEsc(If(h1CD01.Trim <> "", h1CD01.Substring(4, 2), "")) & "'"
+                        sSQL &= ",J100201 = '" & SqlEsc(If(h1CD01.Trim <> "", Mid(h1CD01, 1, 2), "")) & "'"
+                        sSQL &= ",J100301 = '" & SqlEsc(If(h1CD01.Trim <> "", Mid(h1CD01, 3, 2), "")) & "'"
+                        sSQL &= ",J100401 = '" & SqlEsc(If(h1CD01.Trim <> "", Mid(h1CD01, 5, 2), "")) & "'"
                         If hNENDOb.Trim <> "" And h1CD01.Trim <> "" Then
                             sSQL &= ",J104001 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h1CD01.Trim) & "'")) & "'"
                         Else
@@ -154,9 +154,9 @@ Partial Public Class FPDCLASSjH30
                         sSQL &= ",J104801 = " & Val(JISYFDW2(20, j))
 
                         sSQL &= ",J100102 = '" & SqlEsc(JISYFDW2(21, j)) & "'"
-                        sSQL &= ",J100202 = '" & SqlEsc(If(h1CD02.Trim <> "", h1CD02.Substring(0, 2), "")) & "'"
-                        sSQL &= ",J100302 = '" & SqlEsc(If(h1CD02.Trim <> "", h1CD02.Substring(2, 2), "")) & "'"
-                        sSQL &= ",J100402 = '" & SqlEsc(If(h1CD02.Trim <> "", h1CD02.Substring(4, 2), "")) & "'"
+                        sSQL &= ",J100202 = '" & SqlEsc(If(h1CD02.Trim <> "", Mid(h1CD02, 1, 2), "")) & "'"
+                        sSQL &= ",J100302 = '" & SqlEsc(If(h1CD02.Trim <> "", Mid(h1CD02, 3, 2), "")) & "'"
+                        sSQL &= ",J100402 = '" & SqlEsc(If(h1CD02.Trim <> "", Mid(h1CD02, 5, 2), "")) & "'"
                         If hNENDOb.Trim <> "" And h1CD02.Trim <> "" Then
                             sSQL &= ",J104002 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h1CD02.Trim) & "'")) & "'"
                         Else
@@ -170,9 +170,9 @@ Partial Public Class FPDCLASSjH30
                         sSQL &= ",J104802 = " & Val(JISYFDW2(27, j))
 
                         sSQL &= ",J100103 = '" & SqlEsc(JISYFDW2(28, j)) & "'"
-                        sSQL &= ",J100203 = '" & SqlEsc(If(h1CD03.Trim <> "", h1CD03.Substring(0, 2), "")) & "'"
-                        sSQL &= ",J100303 = '" & SqlEsc(If(h1CD03.Trim <> "", h1CD03.Substring(2, 2), "")) & "'"
-                        sSQL &= ",J100403 = '" & SqlEsc(If(h1CD03.Trim <> "", h1CD03.Substring(4, 2), "")) & "'"
+                        sSQL &= ",J100203 = '" & SqlEsc(If(h1CD03.Trim <> "", Mid(h1CD03, 1, 2), "")) & "'"
+                        sSQL &= ",J100303 = '" & SqlEsc(If(h1CD03.Trim <> "", Mid(h1CD03, 3, 2), "")) & "'"
+                        sSQL &= ",J100403 = '" & SqlEsc(If(h1CD03.Trim <> "", Mid(h1CD03, 5, 2), "")) & "'"
                         If hNENDOb.Trim <> "" And h1CD03.Trim <> "" Then
                             sSQL &= ",J104003 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h1CD03.Trim) & "'")) & "'"
                         Else
@@ -186,9 +186,9 @@ Partial Public Class FPDCLASSjH30
                         sSQL &= ",J104803 = " & Val(JISYFDW2(34, j))
 
                         sSQL &= ",J100104 = '" & SqlEsc(JISYFDW2(35, j)) & "'"
-                        sSQL &= ",J100204 = '" & SqlEsc(If(h1CD04.Trim <> "", h1CD04.Substring(0, 2), "")) & "'"
-                        sSQL &= ",J100304 = '" & SqlEsc(If(h1CD04.Trim <> "", h1CD04.Substring(2, 2), "")) & "'"
-                        sSQL &= ",J100404 = '" & SqlEsc(If(h1CD04.Trim <> "", h1CD04.Substring(4, 2), "")) & "'"
+                        sSQL &= ",J100204 = '" & SqlEsc(If(h1CD04.Trim <> "", Mid(h1CD04, 1, 2), "")) & "'"
+                        sSQL &= ",J100304 = '" & SqlEsc(If(h1CD04.Trim <> "", Mid(h1CD04, 3, 2), "")) & "'"
+                        sSQL &= ",J100404 = '" & SqlEsc(If(h1CD04.Trim <> "", Mid(h1CD04, 5, 2), "")) & "'"
                         If hNENDOb.Trim <> "" And h1CD04.Trim <> "" Then
                             sSQL &= ",J104004 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h1CD04.Trim) & "'")) & "'"
                         Else
@@ -202,9 +202,9 @@ Partial Public Class FPDCLASSjH30
                         sSQL &= ",J104804 = " & Val(JISYFDW2(41, j))
 
                         sSQL &= ",J100105 = '" & SqlEsc(JISYFDW2(42, j)) & "'"
-                        sSQL &= ",J100205 = '" & SqlEsc(If(h1CD05.Trim <> "", h1CD05.Substring(0, 2), "")) & "'"
-                        sSQL &= ",J100305 = '" & SqlEsc(If(h1CD05.Trim <> "", h1CD05.Substring(2, 2), "")) & "'"
-                        sSQL &= ",J100405 = '" & SqlEsc(If(h1CD05.Trim <> "", h1CD05.Substring(4, 2), "")) & "'"
+                        sSQL &= ",J100205 = '" & SqlEsc(If(h1CD05.Trim <> "", Mid(h1CD05, 1, 2), "")) & "'"
+                        sSQL &= ",J100305 = '" & SqlEsc(If(h1CD05.Trim <> "", Mid(h1CD05, 3, 2), "")) & "'"
+                        sSQL &= ",J100405 = '" & SqlEsc(If(h1CD05.Trim <> "", Mid(h1CD05, 5, 2), "")) & "'"
                         If hNENDOb.Trim <> "" And h1CD05.Trim <> "" Then
                             sSQL &= ",J104005 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h1CD05.Trim) & "'")) & "'"
                         Else
@@ -218,9 +218,9 @@ Partial Public Class FPDCLASSjH30
                         sSQL &= ",J104805 = " & Val(JISYFDW2(48, j))
 
                         sSQL &= ",J100106 = '" & SqlEsc(JISYFDW2(49, j)) & "'"
-                        sSQL &= ",J100206 = '" & SqlEsc(If(h1CD06.Trim <> "", h1CD06.Substring(0, 2), "")) & "'"
-                        sSQL &= ",J100306 = '" & SqlEsc(If(h1CD06.Trim <> "", h1CD06.Substring(2, 2), "")) & "'"
-                        sSQL &= ",J100406 = '" & SqlEsc(If(h1CD06.Trim <> "", h1CD06.Substring(4, 2), "")) & "'"
+                        sSQL &= ",J100206 = '" & SqlEsc(If(h1CD06.Trim <> "", Mid(h1CD06, 1, 2), "")) & "'"
+                        sSQL &= ",J100306 = '" & SqlEsc(If(h1CD06.Trim <> "", Mid(h1CD06, 3, 2), "")) & "'"
+                        sSQL &= ",J100406 = '" & SqlEsc(If(h1CD06.Trim <> "", Mid(h1CD06, 5, 2), "")) & "'"
                         If hNENDOb.Trim <> "" And h1CD06.Trim <> "" Then
                             sSQL &= ",J104006 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h1CD06.Trim) & "'")) & "'"
                         Else
@@ -234,9 +234,9 @@ Partial Public Class FPDCLASSjH30
                         sSQL &= ",J104806 = " & Val(JISYFDW2(55, j))
 
                         sSQL &= ",J100107 = '" & SqlEsc(JISYFDW2(56, j)) & "'"
-                        sSQL &= ",J100207 = '" & SqlEsc(If(h1CD07.Trim <> "", h1CD07.Substring(0, 2), "")) & "'"
-                        sSQL &= ",J100307 = '" & SqlEsc(If(h1CD07.Trim <> "", h1CD07.Substring(2, 2), "")) & "'"
-                        sSQL &= ",J100407 = '" & SqlEsc(If(h1CD07.Trim <> "", h1CD07.Substring(4, 2), "")) & "'"
+                        sSQL &= ",J100207 = '" & SqlEsc(If(h1CD07.Trim <> "", Mid(h1CD07, 1, 2), "")) & "'"
+                        sSQL &= ",J100307 = '" & SqlEsc(If(h1CD07.Trim <> "", Mid(h1CD07, 3, 2), "")) & "'"
+                        sSQL &= ",J100407 = '" & SqlEsc(If(h1CD07.Trim <> "", Mid(h1CD07, 5, 2), "")) & "'"
                         If hNENDOb.Trim <> "" And h1CD07.Trim <> "" Then
                             sSQL &= ",J104007 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h1CD07.Trim) & "'")) & "'"
                         Else
@@ -250,9 +250,9 @@ Partial Public Class FPDCLASSjH30
                         sSQL &= ",J104807 = " & Val(JISYFDW2(62, j))
 
                         sSQL &= ",J100108 = '" & SqlEsc(JISYFDW2(63, j)) & "'"
-                        sSQL &= ",J100208 = '" & SqlEsc(If(h1CD08.Trim <> "", h1CD08.Substring(0, 2), "")) & "'"
-                        sSQL &= ",J100308 = '" & SqlEsc(If(h1CD08.Trim <> "", h1CD08.Substring(2, 2), "")) & "'"
-                        sSQL &= ",J100408 = '" & SqlEsc(If(h1CD08.Trim <> "", h1CD08.Substring(4, 2), "")) & "'"
+                        sSQL &= ",J100208 = '" & SqlEsc(If(h1CD08.Trim <> "", Mid(h1CD08, 1, 2), "")) & "'"
+                        sSQL &= ",J100308 = '" & SqlEsc(If(h1CD08.Trim <> "", Mid(h1CD08, 3, 2), "")) & "'"
+                        sSQL &= ",J100408 = '" & SqlEsc(If(h1CD08.Trim <> "", Mid(h1CD08, 5, 2), "")) & "'"
                         If hNENDOb.Trim <> "" And h1CD08.Trim <> "" Then
                             sSQL &= ",J104008 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h1CD08.Trim) & "'")) & "'"
                         Else
@@ -266,9 +266,9 @@ Partial Public Class FPDCLASSjH30
                         sSQL &= ",J104808 = " & Val(JISYFDW2(69, j))
 
                         sSQL &= ",J100109 = '" & SqlEsc(JISYFDW2(70, j)) & "'"
-                        sSQL &= ",J100209 = '" & SqlEsc(If(h1CD09.Trim <> "", h1CD09.Substring(0, 2), "")) & "'"
-                        sSQL &= ",J100309 = '" & SqlEsc(If(h1CD09.Trim <> "", h1CD09.Substring(2, 2), "")) & "'"
-                        sSQL &= ",J100409 = '" & SqlEsc(If(h1CD09.Trim <> "", h1CD09.Substring(4, 2), "")) & "'"
+                        sSQL &= ",J100209 = '" & SqlEsc(If(h1CD09.Trim <> "", Mid(h1CD09, 1, 2), "")) & "'"
+                        sSQL &= ",J100309 = '" & SqlEsc(If(h1CD09.Trim <> "", Mid(h1CD09, 3, 2), "")) & "'"
+                        sSQL &= ",J100409 = '" & SqlEsc(If(h1CD09.Trim <> "", Mid(h1CD09, 5, 2), "")) & "'"
                         If hNENDOb.Trim <> "" And h1CD09.Trim <> "" Then
                             sSQL &= ",J104009 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h1CD09.Trim) & "'")) & "'"
                         Else
@@ -282,9 +282,9 @@ Partial Public Class FPDCLASSjH30
                         sSQL &= ",J104809 = " & Val(JISYFDW2(76, j))
 
                         sSQL &= ",J100110 = '" & SqlEsc(dat(0)) & "'"
-                        sSQL &= ",J100210 = '" & SqlEsc(If(h1CD10.Trim <> "", h1CD10.Substring(0, 2), "")) & "'"
-                        sSQL &= ",J100310 = '" & SqlEsc(If(h1CD10.Trim <> "", h1CD10.Substring(2, 2), "")) & "'"
-                        sSQL &= ",J100410 = '" & SqlEsc(If(h1CD10.Trim <> "", h1CD10.Substring(4, 2), "")) & "'"
+                        sSQL &= ",J100210 = '" & SqlEsc(If(h1CD10.Trim <> "", Mid(h1CD10, 1, 2), "")) & "'"
+                        sSQL &= ",J100310 = '" & SqlEsc(If(h1CD10.Trim <> "", Mid(h1CD10, 3, 2), "")) & "'"
+                        sSQL &= ",J100410 = '" & SqlEsc(If(h1CD10.Trim <> "", Mid(h1CD10, 5, 2), "")) & "'"
                         If hNENDOb.Trim <> "" And h1CD10.Trim <> "" Then
                             sSQL &= ",J104010 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h1CD10.Trim) & "'")) & "'"
                         Else
@@ -298,9 +298,9 @@ Partial Public Class FPDCLASSjH30
                         sSQL &= ",J104810 = " & Val(dat(6))
 
                         sSQL &= ",J100111 = '" & SqlEsc(dat(7)) & "'"
-                        sSQL &= ",J100211 = '" & SqlEsc(If(h1CD11.Trim <> "", h1CD11.Substring(0, 2), "")) & "'"
-                        sSQL &= ",J100311 = '" & SqlEsc(If(h1CD11.Trim <> "", h1CD11.Substring(2, 2), "")) & "'"
-                        sSQL &= ",J100411 = '" & SqlEsc(If(h1CD11.Trim <> "", h1CD11.Substring(4, 2), "")) & "'"
+                        sSQL &= ",J100211 = '" & SqlEsc(If(h1CD11.Trim <> "", Mid(h1CD11, 1, 2), "")) & "'"
+                        sSQL &= ",J100311 = '" & SqlEsc(If(h1CD11.Trim <> "", Mid(h1CD11, 3, 2), "")) & "'"
+                        sSQL &= ",J100411 = '" & SqlEsc(If(h1CD11.Trim <> "", Mid(h1CD11, 5, 2), "")) & "'"
                         If hNENDOb.Trim <> "" And h1CD11.Trim <> "" Then
                             sSQL &= ",J104011 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h1CD11.Trim) & "'")) & "'"
                         Else
@@ -314,9 +314,9 @@ Partial Public Class FPDCLASSjH30
                         sSQL &= ",J104811 = " & Val(dat(13))
 
                         sSQL &= ",J100112 = '" & SqlEsc(dat(14)) & "'"
-                        sSQL &= ",J100212 = '" & SqlEsc(If(h1CD12.Trim <> "", h1CD12.Substring(0, 2), "")) & "'"
-                        sSQL &= ",J100312 = '" & SqlEsc(If(h1CD12.Trim <> "", h1CD12.Substring(2, 2), "")) & "'"
-                        sSQL &= ",J100412 = '" & SqlEsc(If(h1CD12.Trim <> "", h1CD12.Substring(4, 2), "")) & "'"
+                        sSQL &= ",J100212 = '" & SqlEsc(If(h1CD12.Trim <> "", Mid(h1CD12, 1, 2), "")) & "'"
+                        sSQL &= ",J100312 = '" & SqlEsc(If(h1CD12.Trim <> "", Mid(h1CD12, 3, 2), "")) & "'"
+                        sSQL &= ",J100412 = '" & SqlEsc(If(h1CD12.Trim <> "", Mid(h1CD12, 5, 2), "")) & "'"
                         If hNENDOb.Trim <> "" And h1CD12.Trim <> "" Then
                             sSQL &= ",J104012 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h1CD12.Trim) & "'")) & "'"
                         Else
@@ -330,9 +330,9 @@ Partial Public Class FPDCLASSjH30
                         sSQL &= ",J104812 = " & Val(dat(20))
 
                         sSQL &= ",J100113 = '" & SqlEsc(dat(21)) & "'"
-                        sSQL &= ",J100213 = '" & SqlEsc(If(h1CD13.Trim <> "", h1CD13.Substring(0, 2), "")) & "'"
-                        sSQL &= ",J100313 = '" & SqlEsc(If(h1CD13.Trim <> "", h1CD13.Substring(2, 2), "")) & "'"
-                        sSQL &= ",J100413 = '" & SqlEsc(If(h1CD13.Trim <> "", h1CD13.Substring(4, 2), "")) & "'"
+                        sSQL &= ",J100213 = '" & SqlEsc(If(h1CD13.Trim <> "", Mid(h1CD13, 1, 2), "")) & "'"
+                        sSQL &= ",J100313 = '" & SqlEsc(If(h1CD13.Trim <> "", Mid(h1CD13, 3, 2), "")) & "'"
+                        sSQL &= ",J100413 = '" & SqlEsc(If(h1CD13.Trim <> "", Mid(h1CD13, 5, 2), "")) & "'"
                         If hNENDOb.Trim <> "" And h1CD13.Trim <> "" Then
                             sSQL &= ",J104013 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h1CD13.Trim) & "'")) & "'"
                         Else
@@ -346,9 +346,9 @@ Partial Public Class FPDCLASSjH30
                         sSQL &= ",J104813 = " & Val(dat(27))
 
                         sSQL &= ",J100114 = '" & SqlEsc(dat(28)) & "'"
-                        sSQL &= ",J100214 = '" & SqlEsc(If(h1CD14.Trim <> "", h1CD14.Substring(0, 2), "")) & "'"
-                        sSQL &= ",J100314 = '" & SqlEsc(If(h1CD14.Trim <> "", h1CD14.Substring(2, 2), "")) & "'"
-                        sSQL &= ",J100414 = '" & SqlEsc(If(h1CD14.Trim <> "", h1CD14.Substring(4, 2), "")) & "'"
+                        sSQL &= ",J100214 = '" & SqlEsc(If(h1CD14.Trim <> "", Mid(h1CD14, 1, 2), "")) & "'"
+                        sSQL &= ",J100314 = '" & SqlEsc(If(h1CD14.Trim <> "", Mid(h1CD14, 3, 2), "")) & "'"
+                        sSQL &= ",J100414 = '" & SqlEsc(If(h1CD14.Trim <> "", Mid(h1CD14, 5, 2), "")) & "'"
                         If hNENDOb.Trim <> "" And h1CD14.Trim <> "" Then
                             sSQL &= ",J104014 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h1CD14.Trim) & "'")) & "'"
                         Else
@@ -362,9 +362,9 @@ Partial Public Class FPDCLASSjH30
                         sSQL &= ",J104814 = " & Val(dat(34))
 
                         sSQL &= ",J100115 = '" & SqlEsc(dat(35)) & "'"
-                        sSQL &= ",J100215 = '" & SqlEsc(If(h1CD15.Trim <> "", h1CD15.Substring(0, 2), "")) & "'"
-                        sSQL &= ",J100315 = '" & SqlEsc(If(h1CD15.Trim <> "", h1CD15.Substring(2, 2), "")) & "'"
-                        sSQL &= ",J100415 = '" & SqlEsc(If(h1CD15.Trim <> "", h1CD15.Substring(4, 2), "")) & "'"
+                        sSQL &= ",J100215 = '" & SqlEsc(If(h1CD15.Trim <> "", Mid(h1CD15, 1, 2), "")) & "'"
+                        sSQL &= ",J100315 = '" & SqlEsc(If(h1CD15.Trim <> "", Mid(h1CD15, 3, 2), "")) & "'"
+                        sSQL &= ",J100415 = '" & SqlEsc(If(h1CD15.Trim <> "", Mid(h1CD15, 5, 2), "")) & "'"
                         If hNENDOb.Trim <> "" And h1CD15.Trim <> "" Then
                             sSQL &= ",J104015 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h1CD15.Trim) & "'")) & "'"
                         Else
@@ -385,9 +385,9 @@ Partial Public Class FPDCLASSjH30
 
                         '200
                         sSQL &= ",J200101 = '" & SqlEsc(dat3(0)) & "'"
-                        sSQL &= ",J200201 = '" & SqlEsc(If(h2CD01.Trim <> "", h2CD01.Substring(0, 2), "")) & "'"
-                        sSQL &= ",J200301 = '" & SqlEsc(If(h2CD01.Trim <> "", h2CD01.Substring(2, 2), "")) & "'"
-                        sSQL &= ",J200401 = '" & SqlEsc(If(h2CD01.Trim <> "", h2CD01.Substring(4, 2), "")) & "'"
+                        sSQL &= ",J200201 = '" & SqlEsc(If(h2CD01.Trim <> "", Mid(h2CD01, 1, 2), "")) & "'"
+                        sSQL &= ",J200301 = '" & SqlEsc(If(h2CD01.Trim <> "", Mid(h2CD01, 3, 2), "")) & "'"
+                        sSQL &= ",J200401 = '" & SqlEsc(If(h2CD01.Trim <> "", Mid(h2CD01, 5, 2), "")) & "'"
                         If hNENDOb.Trim <> "" And h2CD01.Trim <> "" Then
                             sSQL &= ",J204001 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h2CD01.Trim) & "'")) & "'"
                         Else
@@ -401,9 +401,9 @@ Partial Public Class FPDCLASSjH30
                         sSQL &= ",J204801 = " & Val(dat3(6))
 
                         sSQL &= ",J200102 = '" & SqlEsc(dat3(7)) & "'"
-                        sSQL &= ",J200202 = '" & SqlEsc(If(h2CD02.Trim <> "", h2CD02.Substring(0, 2), "")) & "'"
-                        sSQL &= ",J200302 = '" & SqlEsc(If(h2CD02.Trim <> "", h2CD02.Substring(2, 2), "")) & "'"
-                        sSQL &= ",J200402 = '" & SqlEsc(If(h2CD02.Trim <> "", h2CD02.Substring(4, 2), "")) & "'"
+                        sSQL &= ",J200202 = '" & SqlEsc(If(h2CD02.Trim <> "", Mid(h2CD02, 1, 2), "")) & "'"
+                        sSQL &= ",J200302 = '" & SqlEsc(If(h2CD02.Trim <> "", Mid(h2CD02, 3, 2), "")) & "'"
+                        sSQL &= ",J200402 = '" & SqlEsc(If(h2CD02.Trim <> "", Mid(h2CD02, 5, 2), "")) & "'"
                         If hNENDOb.Trim <> "" And h2CD02.Trim <> "" Then
                             sSQL &= ",J204002 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h2CD02.Trim) & "'")) & "'"
                         Else
@@ -417,9 +417,9 @@ Partial Public Class FPDCLASSjH30
                         sSQL &= ",J204802 = " & Val(dat3(13))
 
                         sSQL &= ",J200103 = '" & SqlEsc(dat3(14)) & "'"
-                        sSQL &= ",J200203 = '" & SqlEsc(If(h2CD03.Trim <> "", h2CD03.Substring(0, 2), "")) & "'"
-                        sSQL &= ",J200303 = '" & SqlEsc(If(h2CD03.Trim <> "", h2CD03.Substring(2, 2), "")) & "'"
-                        sSQL &= ",J200403 = '" & SqlEsc(If(h2CD03.Trim <> "", h2CD03.Substring(4, 2), "")) & "'"
+                        sSQL &= ",J200203 = '" & SqlEsc(If(h2CD03.Trim <> "", Mid(h2CD03, 1, 2), "")) & "'"
+                        sSQL &= ",J200303 = '" & SqlEsc(If(h2CD03.Trim <> "", Mid(h2CD03, 3, 2), "")) & "'"
+                        sSQL &= ",J200403 = '" & SqlEsc(If(h2CD03.Trim <> "", Mid(h2CD03, 5, 2), "")) & "'"
                         If hNENDOb.Trim <> "" And h2CD03.Trim <> "" Then
                             sSQL &= ",J204003 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h2CD03.Trim) & "'")) & "'"
                         Else
@@ -433,9 +433,9 @@ Partial Public Class FPDCLASSjH30
                         sSQL &= ",J204803 = " & Val(dat3(20))
 
                         sSQL &= ",J200104 = '" & SqlEsc(dat3(21)) & "'"
-                        sSQL &= ",J200204 = '" & SqlEsc(If(h2CD04.Trim <> "", h2CD04.Substring(0, 2), "")) & "'"
-                        sSQL &= ",J200304 = '" & SqlEsc(If(h2CD04.Trim <> "", h2CD04.Substring(2, 2), "")) & "'"
-                        sSQL &= ",J200404 = '" & SqlEsc(If(h2CD04.Trim <> "", h2CD04.Substring(4, 2), "")) & "'"
+                        sSQL &= ",J200204 = '" & SqlEsc(If(h2CD04.Trim <> "", Mid(h2CD04, 1, 2), "")) & "'"
+                        sSQL &= ",J200304 = '" & SqlEsc(If(h2CD04.Trim <> "", Mid(h2CD04, 3, 2), "")) & "'"
+                        sSQL &= ",J200404 = '" & SqlEsc(If(h2CD04.Trim <> "", Mid(h2CD04, 5, 2), "")) & "'"
                         If hNENDOb.Trim <> "" And h2CD04.Trim <> "" Then
                             sSQL &= ",J204004 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h2CD04.Trim) & "'")) & "'"
                         Else
@@ -449,9 +449,9 @@ Partial Public Class FPDCLASSjH30
                         sSQL &= ",J204804 = " & Val(dat3(27))
 
                         sSQL &= ",J200105 = '" & SqlEsc(dat3(28)) & "'"
-                        sSQL &= ",J200205 = '" & SqlEsc(If(h2CD05.Trim <> "", h2CD05.Substring(0, 2), "")) & "'"
-                        sSQL &= ",J200305 = '" & SqlEsc(If(h2CD05.Trim <> "", h2CD05.Substring(2, 2), "")) & "'"
-                        sSQL &= ",J200405 = '" & SqlEsc(If(h2CD05.Trim <> "", h2CD05.Substring(4, 2), "")) & "'"
+                        sSQL &= ",J200205 = '" & SqlEsc(If(h2CD05.Trim <> "", Mid(h2CD05, 1, 2), "")) & "'"
+                        sSQL &= ",J200305 = '" & SqlEsc(If(h2CD05.Trim <> "", Mid(h2CD05, 3, 2), "")) & "'"
+                        sSQL &= ",J200405 = '" & SqlEsc(If(h2CD05.Trim <> "", Mid(h2CD05, 5, 2), "")) & "'"
                         If hNENDOb.Trim <> "" And h2CD05.Trim <> "" Then
                             sSQL &= ",J204005 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h2CD05.Trim) & "'")) & "'"
                         Else
@@ -465,9 +465,9 @@ Partial Public Class FPDCLASSjH30
                         sSQL &= ",J204805 = " & Val(dat3(34))
 
                         sSQL &= ",J200106 = '" & SqlEsc(dat3(35)) & "'"
-                        sSQL &= ",J200206 = '" & SqlEsc(If(h2CD06.Trim <> "", h2CD06.Substring(0, 2), "")) & "'"
-                        sSQL &= ",J200306 = '" & SqlEsc(If(h2CD06.Trim <> "", h2CD06.Substring(2, 2), "")) & "'"
-                        sSQL &= ",J200406 = '" & SqlEsc(If(h2CD06.Trim <> "", h2CD06.Substring(4, 2), "")) & "'"
+                        sSQL &= ",J200206 = '" & SqlEsc(If(h2CD06.Trim <> "", Mid(h2CD06, 1, 2), "")) & "'"
+                        sSQL &= ",J200306 = '" & SqlEsc(If(h2CD06.Trim <> "", Mid(h2CD06, 3, 2), "")) & "'"
+                        sSQL &= ",J200406 = '" & SqlEsc(If(h2CD06.Trim <> "", Mid(h2CD06, 5, 2), "")) & "'"
                         If hNENDOb.Trim <> "" And h2CD06.Trim <> "" Then
                             sSQL &= ",J204006 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h2CD06.Trim) & "'")) & "'"
                         Else
@@ -481,9 +481,9 @@ Partial Public Class FPDCLASSjH30
                         sSQL &= ",J204806 = " & Val(dat3(41))
 
                         sSQL &= ",J200107 = '" & SqlEsc(dat3(42)) & "'"
-                        sSQL &= ",J200207 = '" & SqlEsc(If(h2CD07.Trim <> "", h2CD07.Substring(0, 2), "")) & "'"
-                        sSQL &= ",J200307 = '" & SqlEsc(If(h2CD07.Trim <> "", h2CD07.Substring(2, 2), "")) & "'"
-                        sSQL &= ",J200407 = '" & SqlEsc(If(h2CD07.Trim <> "", h2CD07.Substring(4, 2), "")) & "'"
+                        sSQL &= ",J200207 = '" & SqlEsc(If(h2CD07.Trim <> "", Mid(h2CD07, 1, 2), "")) & "'"
+                        sSQL &= ",J200307 = '" & SqlEsc(If(h2CD07.Trim <> "", Mid(h2CD07, 3, 2), "")) & "'"
+                        sSQL &= ",J200407 = '" & SqlEsc(If(h2CD07.Trim <> "", Mid(h2CD07, 5, 2), "")) & "'"
                         If hNENDOb.Trim <> "" And h2CD07.Trim <> "" Then
                             sSQL &= ",J204007 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h2CD07.Trim) & "'")) & "'"
                         Else
@@ -497,9 +497,9 @@ Partial Public Class FPDCLASSjH30
                         sSQL &= ",J204807 = " & Val(dat3(48))
 
                         sSQL &= ",J200108 = '" & SqlEsc(dat3(49)) & "'"
-                        sSQL &= ",J200208 = '" & SqlEsc(If(h2CD08.Trim <> "", h2CD08.Substring(0, 2), "")) & "'"
-                        sSQL &= ",J200308 = '" & SqlEsc(If(h2CD08.Trim <> "", h2CD08.Substring(2, 2), "")) & "'"
-                        sSQL &= ",J200408 = '" & SqlEsc(If(h2CD08.Trim <> "", h2CD08.Substring(4, 2), "")) & "'"
+                        sSQL &= ",J200208 = '" & SqlEsc(If(h2CD08.Trim <> "", Mid(h2CD08, 1, 2), "")) & "'"
+                        sSQL &= ",J200308 = '" & SqlEsc(If(h2CD08.Trim <> "", Mid(h2CD08, 3, 2), "")) & "'"
+                        sSQL &= ",J200408 = '" & SqlEsc(If(h2CD08.Trim <> "", Mid(h2CD08, 5, 2), "")) & "'"
                         If hNENDOb.Trim <> "" And h2CD08.Trim <> "" Then
                             sSQL &= ",J204008 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h2CD08.Trim) & "'")) & "'"
                         Else
@@ -513,9 +513,9 @@ Partial Public Class FPDCLASSjH30
                         sSQL &= ",J204808 = " & Val(dat3(55))
 
                         sSQL &= ",J200109 = '" & SqlEsc(dat3(56)) & "'"
-                        sSQL &= ",J200209 = '" & SqlEsc(If(h2CD09.Trim <> "", h2CD09.Substring(0, 2), "")) & "'"
-                        sSQL &= ",J200309 = '" & SqlEsc(If(h2CD09.Trim <> "", h2CD09.Substring(2, 2), "")) & "'"
-                        sSQL &= ",J200409 = '" & SqlEsc(If(h2CD09.Trim <> "", h2CD09.Substring(4, 2), "")) & "'"
+                        sSQL &= ",J200209 = '" & SqlEsc(If(h2CD09.Trim <> "", Mid(h2CD09, 1, 2), "")) & "'"
+                        sSQL &= ",J200309 = '" & SqlEsc(If(h2CD09.Trim <> "", Mid(h2CD09, 3, 2), "")) & "'"
+                        sSQL &= ",J200409 = '" & SqlEsc(If(h2CD09.Trim <> "", Mid(h2CD09, 5, 2), "")) & "'"
                         If hNENDOb.Trim <> "" And h2CD09.Trim <> "" Then
                             sSQL &= ",J204009 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h2CD09.Trim) & "'")) & "'"
                         Else
@@ -529,9 +529,9 @@ Partial Public Class FPDCLASSjH30
                         sSQL &= ",J204809 = " & Val(dat3(62))
 
                         sSQL &= ",J200110 = '" & SqlEsc(dat4(0)) & "'"
-                        sSQL &= ",J200210 = '" & SqlEsc(If(h2CD10.Trim <> "", h2CD10.Substring(0, 2), "")) & "'"
-                        sSQL &= ",J200310 = '" & SqlEsc(If(h2CD10.Trim <> "", h2CD10.Substring(2, 2), "")) & "'"
-                        sSQL &= ",J200410 = '" & SqlEsc(If(h2CD10.Trim <> "", h2CD10.Substring(4, 2), "")) & "'"
+                        sSQL &= ",J200210 = '" & SqlEsc(If(h2CD10.Trim <> "", Mid(h2CD10, 1, 2), "")) & "'"
+                        sSQL &= ",J200310 = '" & SqlEsc(If(h2CD10.Trim <> "", Mid(h2CD10, 3, 2), "")) & "'"
+                        sSQL &= ",J200410 = '" & SqlEsc(If(h2CD10.Trim <> "", Mid(h2CD10, 5, 2), "")) & "'"
                         If hNENDOb.Trim <> "" And h2CD10.Trim <> "" Then
                             sSQL &= ",J204010 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h2CD10.Trim) & "'")) & "'"
                         Else
@@ -545,9 +545,9 @@ Partial Public Class FPDCLASSjH30
                         sSQL &= ",J204810 = " & Val(dat4(6))
 
                         sSQL &= ",J200111 = '" & SqlEsc(dat4(7)) & "'"
-                        sSQL &= ",J200211 = '" & SqlEsc(If(h2CD11.Trim <> "", h2CD11.Substring(0, 2), "")) & "'"
-                        sSQL &= ",J200311 = '" & SqlEsc(If(h2CD11.Trim <> "", h2CD11.Substring(2, 2), "")) & "'"
-                        sSQL &= ",J200411 = '" & SqlEsc(If(h2CD11.Trim <> "", h2CD11.Substring(4, 2), "")) & "'"
+                        sSQL &= ",J200211 = '" & SqlEsc(If(h2CD11.Trim <> "", Mid(h2CD11, 1, 2), "")) & "'"
+                        sSQL &= ",J200311 = '" & SqlEsc(If(h2CD11.Trim <> "", Mid(h2CD11, 3, 2), "")) & "'"
+                        sSQL &= ",J200411 = '" & SqlEsc(If(h2CD11.Trim <> "", Mid(h2CD11, 5, 2), "")) & "'"
                         If hNENDOb.Trim <> "" And h2CD11.Trim <> "" Then
                             sSQL &= ",J204011 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h2CD11.Trim) & "'")) & "'"
                         Else
@@ -561,9 +561,9 @@ Partial Public Class FPDCLASSjH30
                         sSQL &= ",J204811 = " & Val(dat4(13))
 
                         sSQL &= ",J200112 = '" & SqlEsc(dat4(14)) & "'"
-                        sSQL &= ",J200212 = '" & SqlEsc(If(h2CD12.Trim <> "", h2CD12.Substring(0, 2), "")) & "'"
-                        sSQL &= ",J200312 = '" & SqlEsc(If(h2CD12.Trim <> "", h2CD12.Substring(2, 2), "")) & "'"
-                        sSQL &= ",J200412 = '" & SqlEsc(If(h2CD12.Trim <> "", h2CD12.Substring(4, 2), "")) & "'"
+                        sSQL &= ",J200212 = '" & SqlEsc(If(h2CD12.Trim <> "", Mid(h2CD12, 1, 2), "")) & "'"
+                        sSQL &= ",J200312 = '" & SqlEsc(If(h2CD12.Trim <> "", Mid(h2CD12, 3, 2), "")) & "'"
+                        sSQL &= ",J200412 = '" & SqlEsc(If(h2CD12.Trim <> "", Mid(h2CD12, 5, 2), "")) & "'"
                         If hNENDOb.Trim <> "" And h2CD12.Trim <> "" Then
                             sSQL &= ",J204012 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h2CD12.Trim) & "'")) & "'"
                         Else
@@ -577,9 +577,9 @@ Partial Public Class FPDCLASSjH30
                         sSQL &= ",J204812 = " & Val(dat4(20))
 
                         sSQL &= ",J200113 = '" & SqlEsc(dat4(21)) & "'"
-                        sSQL &= ",J200213 = '" & SqlEsc(If(h2CD13.Trim <> "", h2CD13.Substring(0, 2), "")) & "'"
-                        sSQL &= ",J200313 = '" & SqlEsc(If(h2CD13.Trim <> "", h2CD13.Substring(2, 2), "")) & "'"
-                        sSQL &= ",J200413 = '" & SqlEsc(If(h2CD13.Trim <> "", h2CD13.Substring(4, 2), "")) & "'"
+                        sSQL &= ",J200213 = '" & SqlEsc(If(h2CD13.Trim <> "", Mid(h2CD13, 1, 2), "")) & "'"
+                        sSQL &= ",J200313 = '" & SqlEsc(If(h2CD13.Trim <> "", Mid(h2CD13, 3, 2), "")) & "'"
+                        sSQL &= ",J200413 = '" & SqlEsc(If(h2CD13.Trim <> "", Mid(h2CD13, 5, 2), "")) & "'"
                         If hNENDOb.Trim <> "" And h2CD13.Trim <> "" Then
                             sSQL &= ",J204013 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h2CD13.Trim) & "'")) & "'"
                         Else
@@ -593,9 +593,9 @@ Partial Public Class FPDCLASSjH30
                         sSQL &= ",J204813 = " & Val(dat4(27))
 
                         sSQL &= ",J200114 = '" & SqlEsc(dat4(28)) & "'"
-                        sSQL &= ",J200214 = '" & SqlEsc(If(h2CD14.Trim <> "", h2CD14.Substring(0, 2), "")) & "'"
-                        sSQL &= ",J200314 = '" & SqlEsc(If(h2CD14.Trim <> "", h2CD14.Substring(2, 2), "")) & "'"
-                        sSQL &= ",J200414 = '" & SqlEsc(If(h2CD14.Trim <> "", h2CD14.Substring(4, 2), "")) & "'"
+                        sSQL &= ",J200214 = '" & SqlEsc(If(h2CD14.Trim <> "", Mid(h2CD14, 1, 2), "")) & "'"
+                        sSQL &= ",J200314 = '" & SqlEsc(If(h2CD14.Trim <> "", Mid(h2CD14, 3, 2), "")) & "'"
+                        sSQL &= ",J200414 = '" & SqlEsc(If(h2CD14.Trim <> "", Mid(h2CD14, 5, 2), "")) & "'"
                         If hNENDOb.Trim <> "" And h2CD14.Trim <> "" Then
                             sSQL &= ",J204014 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h2CD14.Trim) & "'")) & "'"
                         Else
@@ -609,9 +609,9 @@ Partial Public Class FPDCLASSjH30
                         sSQL &= ",J204814 = " & Val(dat4(34))
 
                         sSQL &= ",J200115 = '" & SqlEsc(dat4(35)) & "'"
-                        sSQL &= ",J200215 = '" & SqlEsc(If(h2CD15.Trim <> "", h2CD15.Substring(0, 2), "")) & "'"
-                        sSQL &= ",J200315 = '" & SqlEsc(If(h2CD15.Trim <> "", h2CD15.Substring(2, 2), "")) & "'"
-                        sSQL &= ",J200415 = '" & SqlEsc(If(h2CD15.Trim <> "", h2CD15.Substring(4, 2), "")) & "'"
+                        sSQL &= ",J200215 = '" & SqlEsc(If(h2CD15.Trim <> "", Mid(h2CD15, 1, 2), "")) & "'"
+                        sSQL &= ",J200315 = '" & SqlEsc(If(h2CD15.Trim <> "", Mid(h2CD15, 3, 2), "")) & "'"
+                        sSQL &= ",J200415 = '" & SqlEsc(If(h2CD15.Trim <> "", Mid(h2CD15, 5, 2), "")) & "'"
                         If hNENDOb.Trim <> "" And h2CD15.Trim <> "" Then
                             sSQL &= ",J204015 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h2CD15.Trim) & "'")) & "'"
                         Else
@@ -1002,9 +1002,9 @@ Partial Public Class FPDCLASSjH30
 
                             '100
                             sSQL &= ", '" & SqlEsc(JISYFDW2(14, j)) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h1CD01.Trim <> "", h1CD01.Substring(0, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h1CD01.Trim <> "", h1CD01.Substring(2, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h1CD01.Trim <> "", h1CD01.Substring(4, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h1CD01.Trim <> "", Mid(h1CD01, 1, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h1CD01.Trim <> "", Mid(h1CD01, 3, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h1CD01.Trim <> "", Mid(h1CD01, 5, 2), "")) & "'"
                             If hNENDOb.Trim <> "" And h1CD01.Trim <> "" Then
                                 sSQL &= ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h1CD01.Trim) & "'")) & "'"
                             Else
@@ -1018,9 +1018,9 @@ Partial Public Class FPDCLASSjH30
                             sSQL &= "," & Val(JISYFDW2(20, j))
 
                             sSQL &= ", '" & SqlEsc(JISYFDW2(21, j)) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h1CD02.Trim <> "", h1CD02.Substring(0, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h1CD02.Trim <> "", h1CD02.Substring(2, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h1CD02.Trim <> "", h1CD02.Substring(4, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h1CD02.Trim <> "", Mid(h1CD02, 1, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h1CD02.Trim <> "", Mid(h1CD02, 3, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h1CD02.Trim <> "", Mid(h1CD02, 5, 2), "")) & "'"
                             If hNENDOb.Trim <> "" And h1CD02.Trim <> "" Then
                                 sSQL &= ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h1CD02.Trim) & "'")) & "'"
                             Else
@@ -1034,9 +1034,9 @@ Partial Public Class FPDCLASSjH30
                             sSQL &= "," & Val(JISYFDW2(27, j))
 
                             sSQL &= ", '" & SqlEsc(JISYFDW2(28, j)) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h1CD03.Trim <> "", h1CD03.Substring(0, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h1CD03.Trim <> "", h1CD03.Substring(2, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h1CD03.Trim <> "", h1CD03.Substring(4, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h1CD03.Trim <> "", Mid(h1CD03, 1, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h1CD03.Trim <> "", Mid(h1CD03, 3, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h1CD03.Trim <> "", Mid(h1CD03, 5, 2), "")) & "'"
                             If hNENDOb.Trim <> "" And h1CD03.Trim <> "" Then
                                 sSQL &= ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h1CD03.Trim) & "'")) & "'"
                             Else
@@ -1050,9 +1050,9 @@ Partial Public Class FPDCLASSjH30
                             sSQL &= "," & Val(JISYFDW2(34, j))
 
                             sSQL &= ", '" & SqlEsc(JISYFDW2(35, j)) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h1CD04.Trim <> "", h1CD04.Substring(0, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h1CD04.Trim <> "", h1CD04.Substring(2, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h1CD04.Trim <> "", h1CD04.Substring(4, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h1CD04.Trim <> "", Mid(h1CD04, 1, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h1CD04.Trim <> "", Mid(h1CD04, 3, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h1CD04.Trim <> "", Mid(h1CD04, 5, 2), "")) & "'"
                             If hNENDOb.Trim <> "" And h1CD04.Trim <> "" Then
                                 sSQL &= ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h1CD04.Trim) & "'")) & "'"
                             Else
@@ -1066,9 +1066,9 @@ Partial Public Class FPDCLASSjH30
                             sSQL &= "," & Val(JISYFDW2(41, j))
 
                             sSQL &= ", '" & SqlEsc(JISYFDW2(42, j)) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h1CD05.Trim <> "", h1CD05.Substring(0, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h1CD05.Trim <> "", h1CD05.Substring(2, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h1CD05.Trim <> "", h1CD05.Substring(4, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h1CD05.Trim <> "", Mid(h1CD05, 1, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h1CD05.Trim <> "", Mid(h1CD05, 3, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h1CD05.Trim <> "", Mid(h1CD05, 5, 2), "")) & "'"
                             If hNENDOb.Trim <> "" And h1CD05.Trim <> "" Then
                                 sSQL &= ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h1CD05.Trim) & "'")) & "'"
                             Else
@@ -1082,9 +1082,9 @@ Partial Public Class FPDCLASSjH30
                             sSQL &= "," & Val(JISYFDW2(48, j))
 
                             sSQL &= ", '" & SqlEsc(JISYFDW2(49, j)) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h1CD06.Trim <> "", h1CD06.Substring(0, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h1CD06.Trim <> "", h1CD06.Substring(2, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h1CD06.Trim <> "", h1CD06.Substring(4, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h1CD06.Trim <> "", Mid(h1CD06, 1, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h1CD06.Trim <> "", Mid(h1CD06, 3, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h1CD06.Trim <> "", Mid(h1CD06, 5, 2), "")) & "'"
                             If hNENDOb.Trim <> "" And h1CD06.Trim <> "" Then
                                 sSQL &= ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h1CD06.Trim) & "'")) & "'"
                             Else
@@ -1098,9 +1098,9 @@ Partial Public Class FPDCLASSjH30
                             sSQL &= "," & Val(JISYFDW2(55, j))
 
                             sSQL &= ", '" & SqlEsc(JISYFDW2(56, j)) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h1CD07.Trim <> "", h1CD07.Substring(0, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h1CD07.Trim <> "", h1CD07.Substring(2, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h1CD07.Trim <> "", h1CD07.Substring(4, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h1CD07.Trim <> "", Mid(h1CD07, 1, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h1CD07.Trim <> "", Mid(h1CD07, 3, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h1CD07.Trim <> "", Mid(h1CD07, 5, 2), "")) & "'"
                             If hNENDOb.Trim <> "" And h1CD07.Trim <> "" Then
                                 sSQL &= ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h1CD07.Trim) & "'")) & "'"
                             Else
@@ -1114,9 +1114,9 @@ Partial Public Class FPDCLASSjH30
                             sSQL &= "," & Val(JISYFDW2(62, j))
 
                             sSQL &= ", '" & SqlEsc(JISYFDW2(63, j)) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h1CD08.Trim <> "", h1CD08.Substring(0, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h1CD08.Trim <> "", h1CD08.Substring(2, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h1CD08.Trim <> "", h1CD08.Substring(4, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h1CD08.Trim <> "", Mid(h1CD08, 1, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h1CD08.Trim <> "", Mid(h1CD08, 3, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h1CD08.Trim <> "", Mid(h1CD08, 5, 2), "")) & "'"
                             If hNENDOb.Trim <> "" And h1CD08.Trim <> "" Then
                                 sSQL &= ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h1CD08.Trim) & "'")) & "'"
                             Else
@@ -1130,9 +1130,9 @@ Partial Public Class FPDCLASSjH30
                             sSQL &= "," & Val(JISYFDW2(69, j))
 
                             sSQL &= ", '" & SqlEsc(JISYFDW2(70, j)) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h1CD09.Trim <> "", h1CD09.Substring(0, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h1CD09.Trim <> "", h1CD09.Substring(2, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h1CD09.Trim <> "", h1CD09.Substring(4, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h1CD09.Trim <> "", Mid(h1CD09, 1, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h1CD09.Trim <> "", Mid(h1CD09, 3, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h1CD09.Trim <> "", Mid(h1CD09, 5, 2), "")) & "'"
                             If hNENDOb.Trim <> "" And h1CD09.Trim <> "" Then
                                 sSQL &= ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h1CD09.Trim) & "'")) & "'"
                             Else
@@ -1146,9 +1146,9 @@ Partial Public Class FPDCLASSjH30
                             sSQL &= "," & Val(JISYFDW2(76, j))
 
                             sSQL &= ", '" & SqlEsc(dat(0)) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h1CD10.Trim <> "", h1CD10.Substring(0, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h1CD10.Trim <> "", h1CD10.Substring(2, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h1CD10.Trim <> "", h1CD10.Substring(4, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h1CD10.Trim <> "", Mid(h1CD10, 1, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h1CD10.Trim <> "", Mid(h1CD10, 3, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h1CD10.Trim <> "", Mid(h1CD10, 5, 2), "")) & "'"
                             If hNENDOb.Trim <> "" And h1CD10.Trim <> "" Then
                                 sSQL &= ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h1CD10.Trim) & "'")) & "'"
                             Else
@@ -1162,9 +1162,9 @@ Partial Public Class FPDCLASSjH30
                             sSQL &= "," & Val(dat(6))
 
                             sSQL &= ", '" & SqlEsc(dat(7)) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h1CD11.Trim <> "", h1CD11.Substring(0, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h1CD11.Trim <> "", h1CD11.Substring(2, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h1CD11.Trim <> "", h1CD11.Substring(4, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h1CD11.Trim <> "", Mid(h1CD11, 1, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h1CD11.Trim <> "", Mid(h1CD11, 3, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h1CD11.Trim <> "", Mid(h1CD11, 5, 2), "")) & "'"
                             If hNENDOb.Trim <> "" And h1CD11.Trim <> "" Then
                                 sSQL &= ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h1CD11.Trim) & "'")) & "'"
                             Else
@@ -1178,9 +1178,9 @@ Partial Public Class FPDCLASSjH30
                             sSQL &= "," & Val(dat(13))
 
                             sSQL &= ", '" & SqlEsc(dat(14)) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h1CD12.Trim <> "", h1CD12.Substring(0, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h1CD12.Trim <> "", h1CD12.Substring(2, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h1CD12.Trim <> "", h1CD12.Substring(4, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h1CD12.Trim <> "", Mid(h1CD12, 1, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h1CD12.Trim <> "", Mid(h1CD12, 3, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h1CD12.Trim <> "", Mid(h1CD12, 5, 2), "")) & "'"
                             If hNENDOb.Trim <> "" And h1CD12.Trim <> "" Then
                                 sSQL &= ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h1CD12.Trim) & "'")) & "'"
                             Else
@@ -1194,9 +1194,9 @@ Partial Public Class FPDCLASSjH30
                             sSQL &= "," & Val(dat(20))
 
                             sSQL &= ", '" & SqlEsc(dat(21)) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h1CD13.Trim <> "", h1CD13.Substring(0, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h1CD13.Trim <> "", h1CD13.Substring(2, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h1CD13.Trim <> "", h1CD13.Substring(4, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h1CD13.Trim <> "", Mid(h1CD13, 1, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h1CD13.Trim <> "", Mid(h1CD13, 3, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h1CD13.Trim <> "", Mid(h1CD13, 5, 2), "")) & "'"
                             If hNENDOb.Trim <> "" And h1CD13.Trim <> "" Then
                                 sSQL &= ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h1CD13.Trim) & "'")) & "'"
                             Else
@@ -1210,9 +1210,9 @@ Partial Public Class FPDCLASSjH30
                             sSQL &= "," & Val(dat(27))
 
                             sSQL &= ", '" & SqlEsc(dat(28)) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h1CD14.Trim <> "", h1CD14.Substring(0, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h1CD14.Trim <> "", h1CD14.Substring(2, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h1CD14.Trim <> "", h1CD14.Substring(4, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h1CD14.Trim <> "", Mid(h1CD14, 1, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h1CD14.Trim <> "", Mid(h1CD14, 3, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h1CD14.Trim <> "", Mid(h1CD14, 5, 2), "")) & "'"
                             If hNENDOb.Trim <> "" And h1CD14.Trim <> "" Then
                                 sSQL &= ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h1CD14.Trim) & "'")) & "'"
                             Else
@@ -1226,9 +1226,9 @@ Partial Public Class FPDCLASSjH30
                             sSQL &= "," & Val(dat(34))
 
                             sSQL &= ", '" & SqlEsc(dat(35)) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h1CD15.Trim <> "", h1CD15.Substring(0, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h1CD15.Trim <> "", h1CD15.Substring(2, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h1CD15.Trim <> "", h1CD15.Substring(4, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h1CD15.Trim <> "", Mid(h1CD15, 1, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h1CD15.Trim <> "", Mid(h1CD15, 3, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h1CD15.Trim <> "", Mid(h1CD15, 5, 2), "")) & "'"
                             If hNENDOb.Trim <> "" And h1CD15.Trim <> "" Then
                                 sSQL &= ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h1CD15.Trim) & "'")) & "'"
                             Else
@@ -1249,9 +1249,9 @@ Partial Public Class FPDCLASSjH30
 
                             '200
                             sSQL &= ", '" & SqlEsc(dat3(0)) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h2CD01.Trim <> "", h2CD01.Substring(0, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h2CD01.Trim <> "", h2CD01.Substring(2, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h2CD01.Trim <> "", h2CD01.Substring(4, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h2CD01.Trim <> "", Mid(h2CD01, 1, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h2CD01.Trim <> "", Mid(h2CD01, 3, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h2CD01.Trim <> "", Mid(h2CD01, 5, 2), "")) & "'"
                             If hNENDOb.Trim <> "" And h2CD01.Trim <> "" Then
                                 sSQL &= ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h2CD01.Trim) & "'")) & "'"
                             Else
@@ -1265,9 +1265,9 @@ Partial Public Class FPDCLASSjH30
                             sSQL &= "," & Val(dat3(6))
 
                             sSQL &= ", '" & SqlEsc(dat3(7)) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h2CD02.Trim <> "", h2CD02.Substring(0, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h2CD02.Trim <> "", h2CD02.Substring(2, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h2CD02.Trim <> "", h2CD02.Substring(4, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h2CD02.Trim <> "", Mid(h2CD02, 1, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h2CD02.Trim <> "", Mid(h2CD02, 3, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h2CD02.Trim <> "", Mid(h2CD02, 5, 2), "")) & "'"
                             If hNENDOb.Trim <> "" And h2CD02.Trim <> "" Then
                                 sSQL &= ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h2CD02.Trim) & "'")) & "'"
                             Else
@@ -1281,9 +1281,9 @@ Partial Public Class FPDCLASSjH30
                             sSQL &= "," & Val(dat3(13))
 
                             sSQL &= ", '" & SqlEsc(dat3(14)) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h2CD03.Trim <> "", h2CD03.Substring(0, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h2CD03.Trim <> "", h2CD03.Substring(2, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h2CD03.Trim <> "", h2CD03.Substring(4, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h2CD03.Trim <> "", Mid(h2CD03, 1, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h2CD03.Trim <> "", Mid(h2CD03, 3, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h2CD03.Trim <> "", Mid(h2CD03, 5, 2), "")) & "'"
                             If hNENDOb.Trim <> "" And h2CD03.Trim <> "" Then
                                 sSQL &= ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h2CD03.Trim) & "'")) & "'"
                             Else
@@ -1297,9 +1297,9 @@ Partial Public Class FPDCLASSjH30
                             sSQL &= "," & Val(dat3(20))
 
                             sSQL &= ", '" & SqlEsc(dat3(21)) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h2CD04.Trim <> "", h2CD04.Substring(0, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h2CD04.Trim <> "", h2CD04.Substring(2, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h2CD04.Trim <> "", h2CD04.Substring(4, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h2CD04.Trim <> "", Mid(h2CD04, 1, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h2CD04.Trim <> "", Mid(h2CD04, 3, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h2CD04.Trim <> "", Mid(h2CD04, 5, 2), "")) & "'"
                             If hNENDOb.Trim <> "" And h2CD04.Trim <> "" Then
                                 sSQL &= ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h2CD04.Trim) & "'")) & "'"
                             Else
@@ -1313,9 +1313,9 @@ Partial Public Class FPDCLASSjH30
                             sSQL &= "," & Val(dat3(27))
 
                             sSQL &= ", '" & SqlEsc(dat3(28)) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h2CD05.Trim <> "", h2CD05.Substring(0, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h2CD05.Trim <> "", h2CD05.Substring(2, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h2CD05.Trim <> "", h2CD05.Substring(4, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h2CD05.Trim <> "", Mid(h2CD05, 1, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h2CD05.Trim <> "", Mid(h2CD05, 3, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h2CD05.Trim <> "", Mid(h2CD05, 5, 2), "")) & "'"
                             If hNENDOb.Trim <> "" And h2CD05.Trim <> "" Then
                                 sSQL &= ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h2CD05.Trim) & "'")) & "'"
                             Else
@@ -1329,9 +1329,9 @@ Partial Public Class FPDCLASSjH30
                             sSQL &= "," & Val(dat3(34))
 
                             sSQL &= ", '" & SqlEsc(dat3(35)) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h2CD06.Trim <> "", h2CD06.Substring(0, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h2CD06.Trim <> "", h2CD06.Substring(2, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h2CD06.Trim <> "", h2CD06.Substring(4, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h2CD06.Trim <> "", Mid(h2CD06, 1, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h2CD06.Trim <> "", Mid(h2CD06, 3, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h2CD06.Trim <> "", Mid(h2CD06, 5, 2), "")) & "'"
                             If hNENDOb.Trim <> "" And h2CD06.Trim <> "" Then
                                 sSQL &= ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h2CD06.Trim) & "'")) & "'"
                             Else
@@ -1345,9 +1345,9 @@ Partial Public Class FPDCLASSjH30
                             sSQL &= "," & Val(dat3(41))
 
                             sSQL &= ", '" & SqlEsc(dat3(42)) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h2CD07.Trim <> "", h2CD07.Substring(0, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h2CD07.Trim <> "", h2CD07.Substring(2, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h2CD07.Trim <> "", h2CD07.Substring(4, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h2CD07.Trim <> "", Mid(h2CD07, 1, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h2CD07.Trim <> "", Mid(h2CD07, 3, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h2CD07.Trim <> "", Mid(h2CD07, 5, 2), "")) & "'"
                             If hNENDOb.Trim <> "" And h2CD07.Trim <> "" Then
                                 sSQL &= ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h2CD07.Trim) & "'")) & "'"
                             Else
@@ -1361,9 +1361,9 @@ Partial Public Class FPDCLASSjH30
                             sSQL &= "," & Val(dat3(48))
 
                             sSQL &= ", '" & SqlEsc(dat3(49)) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h2CD08.Trim <> "", h2CD08.Substring(0, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h2CD08.Trim <> "", h2CD08.Substring(2, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h2CD08.Trim <> "", h2CD08.Substring(4, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h2CD08.Trim <> "", Mid(h2CD08, 1, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h2CD08.Trim <> "", Mid(h2CD08, 3, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h2CD08.Trim <> "", Mid(h2CD08, 5, 2), "")) & "'"
                             If hNENDOb.Trim <> "" And h2CD08.Trim <> "" Then
                                 sSQL &= ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h2CD08.Trim) & "'")) & "'"
                             Else
@@ -1377,9 +1377,9 @@ Partial Public Class FPDCLASSjH30
                             sSQL &= "," & Val(dat3(55))
 
                             sSQL &= ", '" & SqlEsc(dat3(56)) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h2CD09.Trim <> "", h2CD09.Substring(0, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h2CD09.Trim <> "", h2CD09.Substring(2, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h2CD09.Trim <> "", h2CD09.Substring(4, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h2CD09.Trim <> "", Mid(h2CD09, 1, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h2CD09.Trim <> "", Mid(h2CD09, 3, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h2CD09.Trim <> "", Mid(h2CD09, 5, 2), "")) & "'"
                             If hNENDOb.Trim <> "" And h2CD09.Trim <> "" Then
                                 sSQL &= ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h2CD09.Trim) & "'")) & "'"
                             Else
@@ -1393,9 +1393,9 @@ Partial Public Class FPDCLASSjH30
                             sSQL &= "," & Val(dat3(62))
 
                             sSQL &= ", '" & SqlEsc(dat4(0)) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h2CD10.Trim <> "", h2CD10.Substring(0, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h2CD10.Trim <> "", h2CD10.Substring(2, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h2CD10.Trim <> "", h2CD10.Substring(4, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h2CD10.Trim <> "", Mid(h2CD10, 1, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h2CD10.Trim <> "", Mid(h2CD10, 3, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h2CD10.Trim <> "", Mid(h2CD10, 5, 2), "")) & "'"
                             If hNENDOb.Trim <> "" And h2CD10.Trim <> "" Then
                                 sSQL &= ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h2CD10.Trim) & "'")) & "'"
                             Else
@@ -1409,9 +1409,9 @@ Partial Public Class FPDCLASSjH30
                             sSQL &= "," & Val(dat4(6))
 
                             sSQL &= ", '" & SqlEsc(dat4(7)) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h2CD11.Trim <> "", h2CD11.Substring(0, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h2CD11.Trim <> "", h2CD11.Substring(2, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h2CD11.Trim <> "", h2CD11.Substring(4, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h2CD11.Trim <> "", Mid(h2CD11, 1, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h2CD11.Trim <> "", Mid(h2CD11, 3, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h2CD11.Trim <> "", Mid(h2CD11, 5, 2), "")) & "'"
                             If hNENDOb.Trim <> "" And h2CD11.Trim <> "" Then
                                 sSQL &= ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h2CD11.Trim) & "'")) & "'"
                             Else
@@ -1425,9 +1425,9 @@ Partial Public Class FPDCLASSjH30
                             sSQL &= "," & Val(dat4(13))
 
                             sSQL &= ", '" & SqlEsc(dat4(14)) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h2CD12.Trim <> "", h2CD12.Substring(0, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h2CD12.Trim <> "", h2CD12.Substring(2, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h2CD12.Trim <> "", h2CD12.Substring(4, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h2CD12.Trim <> "", Mid(h2CD12, 1, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h2CD12.Trim <> "", Mid(h2CD12, 3, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h2CD12.Trim <> "", Mid(h2CD12, 5, 2), "")) & "'"
                             If hNENDOb.Trim <> "" And h2CD12.Trim <> "" Then
                                 sSQL &= ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h2CD12.Trim) & "'")) & "'"
                             Else
@@ -1441,9 +1441,9 @@ Partial Public Class FPDCLASSjH30
                             sSQL &= "," & Val(dat4(20))
 
                             sSQL &= ", '" & SqlEsc(dat4(21)) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h2CD13.Trim <> "", h2CD13.Substring(0, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h2CD13.Trim <> "", h2CD13.Substring(2, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h2CD13.Trim <> "", h2CD13.Substring(4, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h2CD13.Trim <> "", Mid(h2CD13, 1, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h2CD13.Trim <> "", Mid(h2CD13, 3, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h2CD13.Trim <> "", Mid(h2CD13, 5, 2), "")) & "'"
                             If hNENDOb.Trim <> "" And h2CD13.Trim <> "" Then
                                 sSQL &= ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h2CD13.Trim) & "'")) & "'"
                             Else
@@ -1457,9 +1457,9 @@ Partial Public Class FPDCLASSjH30
                             sSQL &= "," & Val(dat4(27))
 
                             sSQL &= ", '" & SqlEsc(dat4(28)) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h2CD14.Trim <> "", h2CD14.Substring(0, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h2CD14.Trim <> "", h2CD14.Substring(2, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h2CD14.Trim <> "", h2CD14.Substring(4, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h2CD14.Trim <> "", Mid(h2CD14, 1, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h2CD14.Trim <> "", Mid(h2CD14, 3, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h2CD14.Trim <> "", Mid(h2CD14, 5, 2), "")) & "'"
                             If hNENDOb.Trim <> "" And h2CD14.Trim <> "" Then
                                 sSQL &= ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h2CD14.Trim) & "'")) & "'"
                             Else
@@ -1473,9 +1473,9 @@ Partial Public Class FPDCLASSjH30
                             sSQL &= "," & Val(dat4(34))
 
                             sSQL &= ", '" & SqlEsc(dat4(35)) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h2CD15.Trim <> "", h2CD15.Substring(0, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h2CD15.Trim <> "", h2CD15.Substring(2, 2), "")) & "'"
-                            sSQL &= ",'" & SqlEsc(If(h2CD15.Trim <> "", h2CD15.Substring(4, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h2CD15.Trim <> "", Mid(h2CD15, 1, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h2CD15.Trim <> "", Mid(h2CD15, 3, 2), "")) & "'"
+                            sSQL &= ",'" & SqlEsc(If(h2CD15.Trim <> "", Mid(h2CD15, 5, 2), "")) & "'"
                             If hNENDOb.Trim <> "" And h2CD15.Trim <> "" Then
                                 sSQL &= ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & hNENDO & "' AND 区分=2 AND CD='" & SqlEsc(h2CD15.Trim) & "'")) & "'"
                             Else

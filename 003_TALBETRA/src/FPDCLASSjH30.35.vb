@@ -157,11 +157,11 @@ Partial Public Class FPDCLASSjH30
                         s += ",J2031 = " & Val(s月1(1))
 
                         s += ",J200101 = '" & SqlLiteral(s月1(2)) & "'"
-                        ' A non-blank code is split into three two-character parts. It must be at
-                        ' least 6 characters long, or Substring throws.
-                        s += ",J200201 = '" & SqlLiteral(If(sJ20220101.Trim <> "", sJ20220101.Substring(0, 2), "")) & "'"
-                        s += ",J200301 = '" & SqlLiteral(If(sJ20220101.Trim <> "", sJ20220101.Substring(2, 2), "")) & "'"
-                        s += ",J200401 = '" & SqlLiteral(If(sJ20220101.Trim <> "", sJ20220101.Substring(4, 2), "")) & "'"
+                        ' A non-blank code is split into three two-character parts. A shorter
+                        ' one gives shorter or empty parts.
+                        s += ",J200201 = '" & SqlLiteral(If(sJ20220101.Trim <> "", Mid(sJ20220101, 1, 2), "")) & "'"
+                        s += ",J200301 = '" & SqlLiteral(If(sJ20220101.Trim <> "", Mid(sJ20220101, 3, 2), "")) & "'"
+                        s += ",J200401 = '" & SqlLiteral(If(sJ20220101.Trim <> "", Mid(sJ20220101, 5, 2), "")) & "'"
                         ' sNENDO always ends in "0101", so in practice this branch turns on
                         ' whether the code is blank.
                         If (sNENDO.Trim <> "" And sJ20220101.Trim <> "") Then
@@ -181,9 +181,9 @@ Partial Public Class FPDCLASSjH30
                         s += ",J204801 = " & Val(s月1(8))
 
                         s += ",J200102 = '" & SqlLiteral(s月1(9)) & "'"
-                        s += ",J200202 = '" & SqlLiteral(If(sJ20220102.Trim <> "", sJ20220102.Substring(0, 2), "")) & "'"
-                        s += ",J200302 = '" & SqlLiteral(If(sJ20220102.Trim <> "", sJ20220102.Substring(2, 2), "")) & "'"
-                        s += ",J200402 = '" & SqlLiteral(If(sJ20220102.Trim <> "", sJ20220102.Substring(4, 2), "")) & "'"
+                        s += ",J200202 = '" & SqlLiteral(If(sJ20220102.Trim <> "", Mid(sJ20220102, 1, 2), "")) & "'"
+                        s += ",J200302 = '" & SqlLiteral(If(sJ20220102.Trim <> "", Mid(sJ20220102, 3, 2), "")) & "'"
+                        s += ",J200402 = '" & SqlLiteral(If(sJ20220102.Trim <> "", Mid(sJ20220102, 5, 2), "")) & "'"
                         If (sNENDO.Trim <> "" And sJ20220102.Trim <> "") Then
                             s += ",J204002 = '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & SqlLiteral(sJ20220102.Trim) & "'")) & "'"
                         Else
@@ -197,9 +197,9 @@ Partial Public Class FPDCLASSjH30
                         s += ",J204802 = " & Val(s月1(15))
 
                         s += ",J200103 = '" & SqlLiteral(s月1(16)) & "'"
-                        s += ",J200203 = '" & SqlLiteral(If(sJ20220103.Trim <> "", sJ20220103.Substring(0, 2), "")) & "'"
-                        s += ",J200303 = '" & SqlLiteral(If(sJ20220103.Trim <> "", sJ20220103.Substring(2, 2), "")) & "'"
-                        s += ",J200403 = '" & SqlLiteral(If(sJ20220103.Trim <> "", sJ20220103.Substring(4, 2), "")) & "'"
+                        s += ",J200203 = '" & SqlLiteral(If(sJ20220103.Trim <> "", Mid(sJ20220103, 1, 2), "")) & "'"
+                        s += ",J200303 = '" & SqlLiteral(If(sJ20220103.Trim <> "", Mid(sJ20220103, 3, 2), "")) & "'"
+                        s += ",J200403 = '" & SqlLiteral(If(sJ20220103.Trim <> "", Mid(sJ20220103, 5, 2), "")) & "'"
                         If (sNENDO.Trim <> "" And sJ20220103.Trim <> "") Then
                             s += ",J204003 = '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & SqlLiteral(sJ20220103.Trim) & "'")) & "'"
                         Else
@@ -213,9 +213,9 @@ Partial Public Class FPDCLASSjH30
                         s += ",J204803 = " & Val(s月1(22))
 
                         s += ",J200104 = '" & SqlLiteral(s月1(23)) & "'"
-                        s += ",J200204 = '" & SqlLiteral(If(sJ20220104.Trim <> "", sJ20220104.Substring(0, 2), "")) & "'"
-                        s += ",J200304 = '" & SqlLiteral(If(sJ20220104.Trim <> "", sJ20220104.Substring(2, 2), "")) & "'"
-                        s += ",J200404 = '" & SqlLiteral(If(sJ20220104.Trim <> "", sJ20220104.Substring(4, 2), "")) & "'"
+                        s += ",J200204 = '" & SqlLiteral(If(sJ20220104.Trim <> "", Mid(sJ20220104, 1, 2), "")) & "'"
+                        s += ",J200304 = '" & SqlLiteral(If(sJ20220104.Trim <> "", Mid(sJ20220104, 3, 2), "")) & "'"
+                        s += ",J200404 = '" & SqlLiteral(If(sJ20220104.Trim <> "", Mid(sJ20220104, 5, 2), "")) & "'"
                         If (sNENDO.Trim <> "" And sJ20220104.Trim <> "") Then
                             s += ",J204004 = '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & SqlLiteral(sJ20220104.Trim) & "'")) & "'"
                         Else
@@ -229,9 +229,9 @@ Partial Public Class FPDCLASSjH30
                         s += ",J204804 = " & Val(s月1(29))
 
                         s += ",J200105 = '" & SqlLiteral(s月1(30)) & "'"
-                        s += ",J200205 = '" & SqlLiteral(If(sJ20220105.Trim <> "", sJ20220105.Substring(0, 2), "")) & "'"
-                        s += ",J200305 = '" & SqlLiteral(If(sJ20220105.Trim <> "", sJ20220105.Substring(2, 2), "")) & "'"
-                        s += ",J200405 = '" & SqlLiteral(If(sJ20220105.Trim <> "", sJ20220105.Substring(4, 2), "")) & "'"
+                        s += ",J200205 = '" & SqlLiteral(If(sJ20220105.Trim <> "", Mid(sJ20220105, 1, 2), "")) & "'"
+                        s += ",J200305 = '" & SqlLiteral(If(sJ20220105.Trim <> "", Mid(sJ20220105, 3, 2), "")) & "'"
+                        s += ",J200405 = '" & SqlLiteral(If(sJ20220105.Trim <> "", Mid(sJ20220105, 5, 2), "")) & "'"
                         If (sNENDO.Trim <> "" And sJ20220105.Trim <> "") Then
                             s += ",J204005 = '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & SqlLiteral(sJ20220105.Trim) & "'")) & "'"
                         Else
@@ -246,9 +246,9 @@ Partial Public Class FPDCLASSjH30
                         s += ",J204805 = " & Val(s月2(5))
 
                         s += ",J200106 = '" & SqlLiteral(s月2(6)) & "'"
-                        s += ",J200206 = '" & SqlLiteral(If(sJ20220106.Trim <> "", sJ20220106.Substring(0, 2), "")) & "'"
-                        s += ",J200306 = '" & SqlLiteral(If(sJ20220106.Trim <> "", sJ20220106.Substring(2, 2), "")) & "'"
-                        s += ",J200406 = '" & SqlLiteral(If(sJ20220106.Trim <> "", sJ20220106.Substring(4, 2), "")) & "'"
+                        s += ",J200206 = '" & SqlLiteral(If(sJ20220106.Trim <> "", Mid(sJ20220106, 1, 2), "")) & "'"
+                        s += ",J200306 = '" & SqlLiteral(If(sJ20220106.Trim <> "", Mid(sJ20220106, 3, 2), "")) & "'"
+                        s += ",J200406 = '" & SqlLiteral(If(sJ20220106.Trim <> "", Mid(sJ20220106, 5, 2), "")) & "'"
                         If (sNENDO.Trim <> "" And sJ20220106.Trim <> "") Then
                             s += ",J204006 = '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & SqlLiteral(sJ20220106.Trim) & "'")) & "'"
                         Else
@@ -262,9 +262,9 @@ Partial Public Class FPDCLASSjH30
                         s += ",J204806 = " & Val(s月2(12))
 
                         s += ",J200107 = '" & SqlLiteral(s月2(13)) & "'"
-                        s += ",J200207 = '" & SqlLiteral(If(sJ20220107.Trim <> "", sJ20220107.Substring(0, 2), "")) & "'"
-                        s += ",J200307 = '" & SqlLiteral(If(sJ20220107.Trim <> "", sJ20220107.Substring(2, 2), "")) & "'"
-                        s += ",J200407 = '" & SqlLiteral(If(sJ20220107.Trim <> "", sJ20220107.Substring(4, 2), "")) & "'"
+                        s += ",J200207 = '" & SqlLiteral(If(sJ20220107.Trim <> "", Mid(sJ20220107, 1, 2), "")) & "'"
+                        s += ",J200307 = '" & SqlLiteral(If(sJ20220107.Trim <> "", Mid(sJ20220107, 3, 2), "")) & "'"
+                        s += ",J200407 = '" & SqlLiteral(If(sJ20220107.Trim <> "", Mid(sJ20220107, 5, 2), "")) & "'"
                         If (sNENDO.Trim <> "" And sJ20220107.Trim <> "") Then
                             s += ",J204007 = '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & SqlLiteral(sJ20220107.Trim) & "'")) & "'"
                         Else
@@ -278,9 +278,9 @@ Partial Public Class FPDCLASSjH30
                         s += ",J204807 = " & Val(s月2(19))
 
                         s += ",J200108 = '" & SqlLiteral(s月2(20)) & "'"
-                        s += ",J200208 = '" & SqlLiteral(If(sJ20220108.Trim <> "", sJ20220108.Substring(0, 2), "")) & "'"
-                        s += ",J200308 = '" & SqlLiteral(If(sJ20220108.Trim <> "", sJ20220108.Substring(2, 2), "")) & "'"
-                        s += ",J200408 = '" & SqlLiteral(If(sJ20220108.Trim <> "", sJ20220108.Substring(4, 2), "")) & "'"
+                        s += ",J200208 = '" & SqlLiteral(If(sJ20220108.Trim <> "", Mid(sJ20220108, 1, 2), "")) & "'"
+                        s += ",J200308 = '" & SqlLiteral(If(sJ20220108.Trim <> "", Mid(sJ20220108, 3, 2), "")) & "'"
+                        s += ",J200408 = '" & SqlLiteral(If(sJ20220108.Trim <> "", Mid(sJ20220108, 5, 2), "")) & "'"
                         If (sNENDO.Trim <> "" And sJ20220108.Trim <> "") Then
                             s += ",J204008 = '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & SqlLiteral(sJ20220108.Trim) & "'")) & "'"
                         Else
@@ -294,9 +294,9 @@ Partial Public Class FPDCLASSjH30
                         s += ",J204808 = " & Val(s月2(26))
 
                         s += ",J200109 = '" & SqlLiteral(s月2(27)) & "'"
-                        s += ",J200209 = '" & SqlLiteral(If(sJ20220109.Trim <> "", sJ20220109.Substring(0, 2), "")) & "'"
-                        s += ",J200309 = '" & SqlLiteral(If(sJ20220109.Trim <> "", sJ20220109.Substring(2, 2), "")) & "'"
-                        s += ",J200409 = '" & SqlLiteral(If(sJ20220109.Trim <> "", sJ20220109.Substring(4, 2), "")) & "'"
+                        s += ",J200209 = '" & SqlLiteral(If(sJ20220109.Trim <> "", Mid(sJ20220109, 1, 2), "")) & "'"
+                        s += ",J200309 = '" & SqlLiteral(If(sJ20220109.Trim <> "", Mid(sJ20220109, 3, 2), "")) & "'"
+                        s += ",J200409 = '" & SqlLiteral(If(sJ20220109.Trim <> "", Mid(sJ20220109, 5, 2), "")) & "'"
                         If (sNENDO.Trim <> "" And sJ20220109.Trim <> "") Then
                             s += ",J204009 = '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & SqlLiteral(sJ20220109.Trim) & "'")) & "'"
                         Else
@@ -503,9 +503,9 @@ Partial Public Class FPDCLASSjH30
                             s += "," & Val(s月1(1))
 
                             s += ", '" & SqlLiteral(s月1(2)) & "'"
-                            s += ",'" & SqlLiteral(If(sJ20220101.Trim <> "", sJ20220101.Substring(0, 2), "")) & "'"
-                            s += ",'" & SqlLiteral(If(sJ20220101.Trim <> "", sJ20220101.Substring(2, 2), "")) & "'"
-                            s += ",'" & SqlLiteral(If(sJ20220101.Trim <> "", sJ20220101.Substring(4, 2), "")) & "'"
+                            s += ",'" & SqlLiteral(If(sJ20220101.Trim <> "", Mid(sJ20220101, 1, 2), "")) & "'"
+                            s += ",'" & SqlLiteral(If(sJ20220101.Trim <> "", Mid(sJ20220101, 3, 2), "")) & "'"
+                            s += ",'" & SqlLiteral(If(sJ20220101.Trim <> "", Mid(sJ20220101, 5, 2), "")) & "'"
                             If (sNENDO.Trim <> "" And sJ20220101.Trim <> "") Then
                                 s += ", '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & SqlLiteral(sJ20220101.Trim) & "'")) & "'"
                             Else
@@ -520,9 +520,9 @@ Partial Public Class FPDCLASSjH30
                             s += "," & Val(s月1(8))
 
                             s += ", '" & SqlLiteral(s月1(9)) & "'"
-                            s += ",'" & SqlLiteral(If(sJ20220102.Trim <> "", sJ20220102.Substring(0, 2), "")) & "'"
-                            s += ",'" & SqlLiteral(If(sJ20220102.Trim <> "", sJ20220102.Substring(2, 2), "")) & "'"
-                            s += ",'" & SqlLiteral(If(sJ20220102.Trim <> "", sJ20220102.Substring(4, 2), "")) & "'"
+                            s += ",'" & SqlLiteral(If(sJ20220102.Trim <> "", Mid(sJ20220102, 1, 2), "")) & "'"
+                            s += ",'" & SqlLiteral(If(sJ20220102.Trim <> "", Mid(sJ20220102, 3, 2), "")) & "'"
+                            s += ",'" & SqlLiteral(If(sJ20220102.Trim <> "", Mid(sJ20220102, 5, 2), "")) & "'"
                             If (sNENDO.Trim <> "" And sJ20220102.Trim <> "") Then
                                 s += ", '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & SqlLiteral(sJ20220102.Trim) & "'")) & "'"
                             Else
@@ -536,9 +536,9 @@ Partial Public Class FPDCLASSjH30
                             s += "," & Val(s月1(15))
 
                             s += ", '" & SqlLiteral(s月1(16)) & "'"
-                            s += ",'" & SqlLiteral(If(sJ20220103.Trim <> "", sJ20220103.Substring(0, 2), "")) & "'"
-                            s += ",'" & SqlLiteral(If(sJ20220103.Trim <> "", sJ20220103.Substring(2, 2), "")) & "'"
-                            s += ",'" & SqlLiteral(If(sJ20220103.Trim <> "", sJ20220103.Substring(4, 2), "")) & "'"
+                            s += ",'" & SqlLiteral(If(sJ20220103.Trim <> "", Mid(sJ20220103, 1, 2), "")) & "'"
+                            s += ",'" & SqlLiteral(If(sJ20220103.Trim <> "", Mid(sJ20220103, 3, 2), "")) & "'"
+                            s += ",'" & SqlLiteral(If(sJ20220103.Trim <> "", Mid(sJ20220103, 5, 2), "")) & "'"
                             If (sNENDO.Trim <> "" And sJ20220103.Trim <> "") Then
                                 s += ", '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & SqlLiteral(sJ20220103.Trim) & "'")) & "'"
                             Else
@@ -552,9 +552,9 @@ Partial Public Class FPDCLASSjH30
                             s += "," & Val(s月1(22))
 
                             s += ", '" & SqlLiteral(s月1(23)) & "'"
-                            s += ",'" & SqlLiteral(If(sJ20220104.Trim <> "", sJ20220104.Substring(0, 2), "")) & "'"
-                            s += ",'" & SqlLiteral(If(sJ20220104.Trim <> "", sJ20220104.Substring(2, 2), "")) & "'"
-                            s += ",'" & SqlLiteral(If(sJ20220104.Trim <> "", sJ20220104.Substring(4, 2), "")) & "'"
+                            s += ",'" & SqlLiteral(If(sJ20220104.Trim <> "", Mid(sJ20220104, 1, 2), "")) & "'"
+                            s += ",'" & SqlLiteral(If(sJ20220104.Trim <> "", Mid(sJ20220104, 3, 2), "")) & "'"
+                            s += ",'" & SqlLiteral(If(sJ20220104.Trim <> "", Mid(sJ20220104, 5, 2), "")) & "'"
                             If (sNENDO.Trim <> "" And sJ20220104.Trim <> "") Then
                                 s += ", '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & SqlLiteral(sJ20220104.Trim) & "'")) & "'"
                             Else
@@ -568,9 +568,9 @@ Partial Public Class FPDCLASSjH30
                             s += "," & Val(s月1(29))
 
                             s += ", '" & SqlLiteral(s月1(30)) & "'"
-                            s += ",'" & SqlLiteral(If(sJ20220105.Trim <> "", sJ20220105.Substring(0, 2), "")) & "'"
-                            s += ",'" & SqlLiteral(If(sJ20220105.Trim <> "", sJ20220105.Substring(2, 2), "")) & "'"
-                            s += ",'" & SqlLiteral(If(sJ20220105.Trim <> "", sJ20220105.Substring(4, 2), "")) & "'"
+                            s += ",'" & SqlLiteral(If(sJ20220105.Trim <> "", Mid(sJ20220105, 1, 2), "")) & "'"
+                            s += ",'" & SqlLiteral(If(sJ20220105.Trim <> "", Mid(sJ20220105, 3, 2), "")) & "'"
+                            s += ",'" & SqlLiteral(If(sJ20220105.Trim <> "", Mid(sJ20220105, 5, 2), "")) & "'"
                             If (sNENDO.Trim <> "" And sJ20220105.Trim <> "") Then
                                 s += ", '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & SqlLiteral(sJ20220105.Trim) & "'")) & "'"
                             Else
@@ -585,9 +585,9 @@ Partial Public Class FPDCLASSjH30
                             s += "," & Val(s月2(5))
 
                             s += ", '" & SqlLiteral(s月2(6)) & "'"
-                            s += ",'" & SqlLiteral(If(sJ20220106.Trim <> "", sJ20220106.Substring(0, 2), "")) & "'"
-                            s += ",'" & SqlLiteral(If(sJ20220106.Trim <> "", sJ20220106.Substring(2, 2), "")) & "'"
-                            s += ",'" & SqlLiteral(If(sJ20220106.Trim <> "", sJ20220106.Substring(4, 2), "")) & "'"
+                            s += ",'" & SqlLiteral(If(sJ20220106.Trim <> "", Mid(sJ20220106, 1, 2), "")) & "'"
+                            s += ",'" & SqlLiteral(If(sJ20220106.Trim <> "", Mid(sJ20220106, 3, 2), "")) & "'"
+                            s += ",'" & SqlLiteral(If(sJ20220106.Trim <> "", Mid(sJ20220106, 5, 2), "")) & "'"
                             If (sNENDO.Trim <> "" And sJ20220106.Trim <> "") Then
                                 s += ", '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & SqlLiteral(sJ20220106.Trim) & "'")) & "'"
                             Else
@@ -601,9 +601,9 @@ Partial Public Class FPDCLASSjH30
                             s += "," & Val(s月2(12))
 
                             s += ", '" & SqlLiteral(s月2(13)) & "'"
-                            s += ",'" & SqlLiteral(If(sJ20220107.Trim <> "", sJ20220107.Substring(0, 2), "")) & "'"
-                            s += ",'" & SqlLiteral(If(sJ20220107.Trim <> "", sJ20220107.Substring(2, 2), "")) & "'"
-                            s += ",'" & SqlLiteral(If(sJ20220107.Trim <> "", sJ20220107.Substring(4, 2), "")) & "'"
+                            s += ",'" & SqlLiteral(If(sJ20220107.Trim <> "", Mid(sJ20220107, 1, 2), "")) & "'"
+                            s += ",'" & SqlLiteral(If(sJ20220107.Trim <> "", Mid(sJ20220107, 3, 2), "")) & "'"
+                            s += ",'" & SqlLiteral(If(sJ20220107.Trim <> "", Mid(sJ20220107, 5, 2), "")) & "'"
                             If (sNENDO.Trim <> "" And sJ20220107.Trim <> "") Then
                                 s += ", '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & SqlLiteral(sJ20220107.Trim) & "'")) & "'"
                             Else
@@ -617,9 +617,9 @@ Partial Public Class FPDCLASSjH30
                             s += "," & Val(s月2(19))
 
                             s += ", '" & SqlLiteral(s月2(20)) & "'"
-                            s += ",'" & SqlLiteral(If(sJ20220108.Trim <> "", sJ20220108.Substring(0, 2), "")) & "'"
-                            s += ",'" & SqlLiteral(If(sJ20220108.Trim <> "", sJ20220108.Substring(2, 2), "")) & "'"
-                            s += ",'" & SqlLiteral(If(sJ20220108.Trim <> "", sJ20220108.Substring(4, 2), "")) & "'"
+                            s += ",'" & SqlLiteral(If(sJ20220108.Trim <> "", Mid(sJ20220108, 1, 2), "")) & "'"
+                            s += ",'" & SqlLiteral(If(sJ20220108.Trim <> "", Mid(sJ20220108, 3, 2), "")) & "'"
+                            s += ",'" & SqlLiteral(If(sJ20220108.Trim <> "", Mid(sJ20220108, 5, 2), "")) & "'"
                             If (sNENDO.Trim <> "" And sJ20220108.Trim <> "") Then
                                 s += ", '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & SqlLiteral(sJ20220108.Trim) & "'")) & "'"
                             Else
@@ -633,9 +633,9 @@ Partial Public Class FPDCLASSjH30
                             s += "," & Val(s月2(26))
 
                             s += ", '" & SqlLiteral(s月2(27)) & "'"
-                            s += ",'" & SqlLiteral(If(sJ20220109.Trim <> "", sJ20220109.Substring(0, 2), "")) & "'"
-                            s += ",'" & SqlLiteral(If(sJ20220109.Trim <> "", sJ20220109.Substring(2, 2), "")) & "'"
-                            s += ",'" & SqlLiteral(If(sJ20220109.Trim <> "", sJ20220109.Substring(4, 2), "")) & "'"
+                            s += ",'" & SqlLiteral(If(sJ20220109.Trim <> "", Mid(sJ20220109, 1, 2), "")) & "'"
+                            s += ",'" & SqlLiteral(If(sJ20220109.Trim <> "", Mid(sJ20220109, 3, 2), "")) & "'"
+                            s += ",'" & SqlLiteral(If(sJ20220109.Trim <> "", Mid(sJ20220109, 5, 2), "")) & "'"
                             If (sNENDO.Trim <> "" And sJ20220109.Trim <> "") Then
                                 s += ", '" & SqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & SqlLiteral(sJ20220109.Trim) & "'")) & "'"
                             Else

@@ -89,9 +89,9 @@ Partial Public Class FPDCLASSjH30
                         wSQL = wSQL & ",J3021 = " & Val(JISYFDW2(8, i))
                         wSQL = wSQL & ",J3031 = " & Val(JISYFDW2(9, i))
                         wSQL = wSQL & ",J300101 = '" & ToSqlText(JISYFDW2(10, i)) & "'"
-                        wSQL = wSQL & ",J300201 = '" & ToSqlText(If(w交付税単位費用積算_a26_01.Trim <> "", w交付税単位費用積算_a26_01.Substring(0, 2), "")) & "'"
-                        wSQL = wSQL & ",J300301 = '" & ToSqlText(If(w交付税単位費用積算_a26_01.Trim <> "", w交付税単位費用積算_a26_01.Substring(2, 2), "")) & "'"
-                        wSQL = wSQL & ",J300401 = '" & ToSqlText(If(w交付税単位費用積算_a26_01.Trim <> "", w交付税単位費用積算_a26_01.Substring(4, 2), "")) & "'"
+                        wSQL = wSQL & ",J300201 = '" & ToSqlText(If(w交付税単位費用積算_a26_01.Trim <> "", Mid(w交付税単位費用積算_a26_01, 1, 2), "")) & "'"
+                        wSQL = wSQL & ",J300301 = '" & ToSqlText(If(w交付税単位費用積算_a26_01.Trim <> "", Mid(w交付税単位費用積算_a26_01, 3, 2), "")) & "'"
+                        wSQL = wSQL & ",J300401 = '" & ToSqlText(If(w交付税単位費用積算_a26_01.Trim <> "", Mid(w交付税単位費用積算_a26_01, 5, 2), "")) & "'"
 
                         If w西暦.Trim <> "" And w交付税単位費用積算_a26_01.Trim <> "" Then       '2019/7/19
                             wSQL = wSQL & ",J304001 = '" & ToSqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度西暦 & "' AND 区分=2 AND CD='" & ToSqlText(w交付税単位費用積算_a26_01.Trim) & "'")) & "'" '2015.4 現在
@@ -107,9 +107,9 @@ Partial Public Class FPDCLASSjH30
                         wSQL = wSQL & ",J304701 = " & Val(JISYFDW2(15, i))
                         wSQL = wSQL & ",J304801 = " & Val(JISYFDW2(16, i))
                         wSQL = wSQL & ",J300102 = '" & ToSqlText(JISYFDW2(17, i)) & "'"
-                        wSQL = wSQL & ",J300202 = '" & ToSqlText(If(w交付税単位費用積算_a27_01.Trim <> "", w交付税単位費用積算_a27_01.Substring(0, 2), "")) & "'"
-                        wSQL = wSQL & ",J300302 = '" & ToSqlText(If(w交付税単位費用積算_a27_01.Trim <> "", w交付税単位費用積算_a27_01.Substring(2, 2), "")) & "'"
-                        wSQL = wSQL & ",J300402 = '" & ToSqlText(If(w交付税単位費用積算_a27_01.Trim <> "", w交付税単位費用積算_a27_01.Substring(4, 2), "")) & "'"
+                        wSQL = wSQL & ",J300202 = '" & ToSqlText(If(w交付税単位費用積算_a27_01.Trim <> "", Mid(w交付税単位費用積算_a27_01, 1, 2), "")) & "'"
+                        wSQL = wSQL & ",J300302 = '" & ToSqlText(If(w交付税単位費用積算_a27_01.Trim <> "", Mid(w交付税単位費用積算_a27_01, 3, 2), "")) & "'"
+                        wSQL = wSQL & ",J300402 = '" & ToSqlText(If(w交付税単位費用積算_a27_01.Trim <> "", Mid(w交付税単位費用積算_a27_01, 5, 2), "")) & "'"
 
                         If w西暦.Trim <> "" And w交付税単位費用積算_a27_01.Trim <> "" Then  '2019/7/19
                             wSQL = wSQL & ",J304002 = '" & ToSqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度西暦 & "' AND 区分=2 AND CD='" & ToSqlText(w交付税単位費用積算_a27_01.Trim) & "'")) & "'" '2015.4 現在
@@ -125,9 +125,9 @@ Partial Public Class FPDCLASSjH30
                         wSQL = wSQL & ",J304702 = " & Val(JISYFDW2(22, i))
                         wSQL = wSQL & ",J304802 = " & Val(JISYFDW2(23, i))
                         wSQL = wSQL & ",J300103 = '" & ToSqlText(JISYFDW2(24, i)) & "'"
-                        wSQL = wSQL & ",J300203 = '" & ToSqlText(If(w交付税単位費用積算_b03_01.Trim <> "", w交付税単位費用積算_b03_01.Substring(0, 2), "")) & "'"
-                        wSQL = wSQL & ",J300303 = '" & ToSqlText(If(w交付税単位費用積算_b03_01.Trim <> "", w交付税単位費用積算_b03_01.Substring(2, 2), "")) & "'"
-                        wSQL = wSQL & ",J300403 = '" & ToSqlText(If(w交付税単位費用積算_b03_01.Trim <> "", w交付税単位費用積算_b03_01.Substring(4, 2), "")) & "'"
+                        wSQL = wSQL & ",J300203 = '" & ToSqlText(If(w交付税単位費用積算_b03_01.Trim <> "", Mid(w交付税単位費用積算_b03_01, 1, 2), "")) & "'"
+                        wSQL = wSQL & ",J300303 = '" & ToSqlText(If(w交付税単位費用積算_b03_01.Trim <> "", Mid(w交付税単位費用積算_b03_01, 3, 2), "")) & "'"
+                        wSQL = wSQL & ",J300403 = '" & ToSqlText(If(w交付税単位費用積算_b03_01.Trim <> "", Mid(w交付税単位費用積算_b03_01, 5, 2), "")) & "'"
 
                         If w西暦.Trim <> "" And w交付税単位費用積算_b03_01.Trim <> "" Then   '2019/7/19
                             wSQL = wSQL & ",J304003 = '" & ToSqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度西暦 & "' AND 区分=2 AND CD='" & ToSqlText(w交付税単位費用積算_b03_01.Trim) & "'")) & "'" '2015.4 現在
@@ -143,9 +143,9 @@ Partial Public Class FPDCLASSjH30
                         wSQL = wSQL & ",J304703 = " & Val(JISYFDW2(29, i))
                         wSQL = wSQL & ",J304803 = " & Val(JISYFDW2(30, i))
                         wSQL = wSQL & ",J300104 = '" & ToSqlText(JISYFDW2(31, i)) & "'"
-                        wSQL = wSQL & ",J300204 = '" & ToSqlText(If(w交付税単位費用積算_b07_01.Trim <> "", w交付税単位費用積算_b07_01.Substring(0, 2), "")) & "'"
-                        wSQL = wSQL & ",J300304 = '" & ToSqlText(If(w交付税単位費用積算_b07_01.Trim <> "", w交付税単位費用積算_b07_01.Substring(2, 2), "")) & "'"
-                        wSQL = wSQL & ",J300404 = '" & ToSqlText(If(w交付税単位費用積算_b07_01.Trim <> "", w交付税単位費用積算_b07_01.Substring(4, 2), "")) & "'"
+                        wSQL = wSQL & ",J300204 = '" & ToSqlText(If(w交付税単位費用積算_b07_01.Trim <> "", Mid(w交付税単位費用積算_b07_01, 1, 2), "")) & "'"
+                        wSQL = wSQL & ",J300304 = '" & ToSqlText(If(w交付税単位費用積算_b07_01.Trim <> "", Mid(w交付税単位費用積算_b07_01, 3, 2), "")) & "'"
+                        wSQL = wSQL & ",J300404 = '" & ToSqlText(If(w交付税単位費用積算_b07_01.Trim <> "", Mid(w交付税単位費用積算_b07_01, 5, 2), "")) & "'"
 
                         If w西暦.Trim <> "" And w交付税単位費用積算_b07_01.Trim <> "" Then    '2019/7/19
                             wSQL = wSQL & ",J304004 = '" & ToSqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度西暦 & "' AND 区分=2 AND CD='" & ToSqlText(w交付税単位費用積算_b07_01.Trim) & "'")) & "'" '2015.4 現在
@@ -161,9 +161,9 @@ Partial Public Class FPDCLASSjH30
                         wSQL = wSQL & ",J304704 = " & Val(JISYFDW2(36, i))
                         wSQL = wSQL & ",J304804 = " & Val(JISYFDW2(37, i))
                         wSQL = wSQL & ",J300105 = '" & ToSqlText(JISYFDW2(38, i)) & "'"
-                        wSQL = wSQL & ",J300205 = '" & ToSqlText(If(w交付税単位費用積算_c11_01.Trim <> "", w交付税単位費用積算_c11_01.Substring(0, 2), "")) & "'"
-                        wSQL = wSQL & ",J300305 = '" & ToSqlText(If(w交付税単位費用積算_c11_01.Trim <> "", w交付税単位費用積算_c11_01.Substring(2, 2), "")) & "'"
-                        wSQL = wSQL & ",J300405 = '" & ToSqlText(If(w交付税単位費用積算_c11_01.Trim <> "", w交付税単位費用積算_c11_01.Substring(4, 2), "")) & "'"
+                        wSQL = wSQL & ",J300205 = '" & ToSqlText(If(w交付税単位費用積算_c11_01.Trim <> "", Mid(w交付税単位費用積算_c11_01, 1, 2), "")) & "'"
+                        wSQL = wSQL & ",J300305 = '" & ToSqlText(If(w交付税単位費用積算_c11_01.Trim <> "", Mid(w交付税単位費用積算_c11_01, 3, 2), "")) & "'"
+                        wSQL = wSQL & ",J300405 = '" & ToSqlText(If(w交付税単位費用積算_c11_01.Trim <> "", Mid(w交付税単位費用積算_c11_01, 5, 2), "")) & "'"
 
                         If w西暦.Trim <> "" And w交付税単位費用積算_c11_01.Trim <> "" Then   ' 	2019/7/19
                             wSQL = wSQL & ",J304005 = '" & ToSqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度西暦 & "' AND 区分=2 AND CD='" & ToSqlText(w交付税単位費用積算_c11_01.Trim) & "'")) & "'" '2015.4 現在
@@ -179,9 +179,9 @@ Partial Public Class FPDCLASSjH30
                         wSQL = wSQL & ",J304705 = " & Val(w保険者協議会等_計_a26_02_AZ(4))
                         wSQL = wSQL & ",J304805 = " & Val(w保険者協議会等_計_a26_02_AZ(5))
                         wSQL = wSQL & ",J300106 = '" & ToSqlText(w保険者協議会等_計_a26_02_AZ(6)) & "'"
-                        wSQL = wSQL & ",J300206 = '" & ToSqlText(If(w交付税単位費用積算_計_a27_02.Trim <> "", w交付税単位費用積算_計_a27_02.Substring(0, 2), "")) & "'"
-                        wSQL = wSQL & ",J300306 = '" & ToSqlText(If(w交付税単位費用積算_計_a27_02.Trim <> "", w交付税単位費用積算_計_a27_02.Substring(2, 2), "")) & "'"
-                        wSQL = wSQL & ",J300406 = '" & ToSqlText(If(w交付税単位費用積算_計_a27_02.Trim <> "", w交付税単位費用積算_計_a27_02.Substring(4, 2), "")) & "'"
+                        wSQL = wSQL & ",J300206 = '" & ToSqlText(If(w交付税単位費用積算_計_a27_02.Trim <> "", Mid(w交付税単位費用積算_計_a27_02, 1, 2), "")) & "'"
+                        wSQL = wSQL & ",J300306 = '" & ToSqlText(If(w交付税単位費用積算_計_a27_02.Trim <> "", Mid(w交付税単位費用積算_計_a27_02, 3, 2), "")) & "'"
+                        wSQL = wSQL & ",J300406 = '" & ToSqlText(If(w交付税単位費用積算_計_a27_02.Trim <> "", Mid(w交付税単位費用積算_計_a27_02, 5, 2), "")) & "'"
 
                         If w西暦.Trim <> "" And w交付税単位費用積算_計_a27_02.Trim <> "" Then       '2019/7/19
                             wSQL = wSQL & ",J304006 = '" & ToSqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度西暦 & "' AND 区分=2 AND CD='" & ToSqlText(w交付税単位費用積算_計_a27_02.Trim) & "'")) & "'" '2015.4 現在
@@ -197,9 +197,9 @@ Partial Public Class FPDCLASSjH30
                         wSQL = wSQL & ",J304706 = " & Val(w保険者協議会等_計_a26_02_AZ(11))
                         wSQL = wSQL & ",J304806 = " & Val(w保険者協議会等_計_a26_02_AZ(12))
                         wSQL = wSQL & ",J300107 = '" & ToSqlText(w保険者協議会等_計_a26_02_AZ(13)) & "'"
-                        wSQL = wSQL & ",J300207 = '" & ToSqlText(If(w交付税単位費用積算_計_b03_02.Trim <> "", w交付税単位費用積算_計_b03_02.Substring(0, 2), "")) & "'"
-                        wSQL = wSQL & ",J300307 = '" & ToSqlText(If(w交付税単位費用積算_計_b03_02.Trim <> "", w交付税単位費用積算_計_b03_02.Substring(2, 2), "")) & "'"
-                        wSQL = wSQL & ",J300407 = '" & ToSqlText(If(w交付税単位費用積算_計_b03_02.Trim <> "", w交付税単位費用積算_計_b03_02.Substring(4, 2), "")) & "'"
+                        wSQL = wSQL & ",J300207 = '" & ToSqlText(If(w交付税単位費用積算_計_b03_02.Trim <> "", Mid(w交付税単位費用積算_計_b03_02, 1, 2), "")) & "'"
+                        wSQL = wSQL & ",J300307 = '" & ToSqlText(If(w交付税単位費用積算_計_b03_02.Trim <> "", Mid(w交付税単位費用積算_計_b03_02, 3, 2), "")) & "'"
+                        wSQL = wSQL & ",J300407 = '" & ToSqlText(If(w交付税単位費用積算_計_b03_02.Trim <> "", Mid(w交付税単位費用積算_計_b03_02, 5, 2), "")) & "'"
 
                         If w西暦.Trim <> "" And w交付税単位費用積算_計_b03_02.Trim <> "" Then       '2019/7/19
                             wSQL = wSQL & ",J304007 = '" & ToSqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度西暦 & "' AND 区分=2 AND CD='" & ToSqlText(w交付税単位費用積算_計_b03_02.Trim) & "'")) & "'" '2015.4 現在
@@ -215,9 +215,9 @@ Partial Public Class FPDCLASSjH30
                         wSQL = wSQL & ",J304707 = " & Val(w保険者協議会等_計_a26_02_AZ(18))
                         wSQL = wSQL & ",J304807 = " & Val(w保険者協議会等_計_a26_02_AZ(19))
                         wSQL = wSQL & ",J300108 = '" & ToSqlText(w保険者協議会等_計_a26_02_AZ(20)) & "'"
-                        wSQL = wSQL & ",J300208 = '" & ToSqlText(If(w交付税単位費用積算_計_b07_02.Trim <> "", w交付税単位費用積算_計_b07_02.Substring(0, 2), "")) & "'"
-                        wSQL = wSQL & ",J300308 = '" & ToSqlText(If(w交付税単位費用積算_計_b07_02.Trim <> "", w交付税単位費用積算_計_b07_02.Substring(2, 2), "")) & "'"
-                        wSQL = wSQL & ",J300408 = '" & ToSqlText(If(w交付税単位費用積算_計_b07_02.Trim <> "", w交付税単位費用積算_計_b07_02.Substring(4, 2), "")) & "'"
+                        wSQL = wSQL & ",J300208 = '" & ToSqlText(If(w交付税単位費用積算_計_b07_02.Trim <> "", Mid(w交付税単位費用積算_計_b07_02, 1, 2), "")) & "'"
+                        wSQL = wSQL & ",J300308 = '" & ToSqlText(If(w交付税単位費用積算_計_b07_02.Trim <> "", Mid(w交付税単位費用積算_計_b07_02, 3, 2), "")) & "'"
+                        wSQL = wSQL & ",J300408 = '" & ToSqlText(If(w交付税単位費用積算_計_b07_02.Trim <> "", Mid(w交付税単位費用積算_計_b07_02, 5, 2), "")) & "'"
 
                         If w西暦.Trim <> "" And w交付税単位費用積算_計_b07_02.Trim <> "" Then        '2019/7/19
                             wSQL = wSQL & ",J304008 = '" & ToSqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度西暦 & "' AND 区分=2 AND CD='" & ToSqlText(w交付税単位費用積算_計_b07_02.Trim) & "'")) & "'" '2015.4 現在
@@ -233,9 +233,9 @@ Partial Public Class FPDCLASSjH30
                         wSQL = wSQL & ",J304708 = " & Val(w保険者協議会等_計_a26_02_AZ(25))
                         wSQL = wSQL & ",J304808 = " & Val(w保険者協議会等_計_a26_02_AZ(26))
                         wSQL = wSQL & ",J300109 = '" & ToSqlText(w保険者協議会等_計_a26_02_AZ(27)) & "'"
-                        wSQL = wSQL & ",J300209 = '" & ToSqlText(If(w交付税単位費用積算_計_c11_02.Trim <> "", w交付税単位費用積算_計_c11_02.Substring(0, 2), "")) & "'"
-                        wSQL = wSQL & ",J300309 = '" & ToSqlText(If(w交付税単位費用積算_計_c11_02.Trim <> "", w交付税単位費用積算_計_c11_02.Substring(2, 2), "")) & "'"
-                        wSQL = wSQL & ",J300409 = '" & ToSqlText(If(w交付税単位費用積算_計_c11_02.Trim <> "", w交付税単位費用積算_計_c11_02.Substring(4, 2), "")) & "'"
+                        wSQL = wSQL & ",J300209 = '" & ToSqlText(If(w交付税単位費用積算_計_c11_02.Trim <> "", Mid(w交付税単位費用積算_計_c11_02, 1, 2), "")) & "'"
+                        wSQL = wSQL & ",J300309 = '" & ToSqlText(If(w交付税単位費用積算_計_c11_02.Trim <> "", Mid(w交付税単位費用積算_計_c11_02, 3, 2), "")) & "'"
+                        wSQL = wSQL & ",J300409 = '" & ToSqlText(If(w交付税単位費用積算_計_c11_02.Trim <> "", Mid(w交付税単位費用積算_計_c11_02, 5, 2), "")) & "'"
 
                         If w西暦.Trim <> "" And w交付税単位費用積算_計_c11_02.Trim <> "" Then
                             wSQL = wSQL & ",J304009 = '" & ToSqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度西暦 & "' AND 区分=2 AND CD='" & ToSqlText(w交付税単位費用積算_計_c11_02.Trim) & "'")) & "'" '2015.4 現在
@@ -424,9 +424,9 @@ Partial Public Class FPDCLASSjH30
                             wSQL = wSQL & "," & Val(JISYFDW2(8, i))
                             wSQL = wSQL & "," & Val(JISYFDW2(9, i))
                             wSQL = wSQL & ", '" & ToSqlText(JISYFDW2(10, i)) & "'"
-                            wSQL = wSQL & ",'" & ToSqlText(If(w交付税単位費用積算_a26_01.Trim <> "", w交付税単位費用積算_a26_01.Substring(0, 2), "")) & "'"
-                            wSQL = wSQL & ",'" & ToSqlText(If(w交付税単位費用積算_a26_01.Trim <> "", w交付税単位費用積算_a26_01.Substring(2, 2), "")) & "'"
-                            wSQL = wSQL & ",'" & ToSqlText(If(w交付税単位費用積算_a26_01.Trim <> "", w交付税単位費用積算_a26_01.Substring(4, 2), "")) & "'"
+                            wSQL = wSQL & ",'" & ToSqlText(If(w交付税単位費用積算_a26_01.Trim <> "", Mid(w交付税単位費用積算_a26_01, 1, 2), "")) & "'"
+                            wSQL = wSQL & ",'" & ToSqlText(If(w交付税単位費用積算_a26_01.Trim <> "", Mid(w交付税単位費用積算_a26_01, 3, 2), "")) & "'"
+                            wSQL = wSQL & ",'" & ToSqlText(If(w交付税単位費用積算_a26_01.Trim <> "", Mid(w交付税単位費用積算_a26_01, 5, 2), "")) & "'"
 
                             If w西暦.Trim <> "" And w交付税単位費用積算_a26_01.Trim <> "" Then   '	2019/7/19
                                 wSQL = wSQL & ", '" & ToSqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度西暦 & "' AND 区分=2 AND CD='" & ToSqlText(w交付税単位費用積算_a26_01.Trim) & "'")) & "'" '2015.4 現在
@@ -442,9 +442,9 @@ Partial Public Class FPDCLASSjH30
                             wSQL = wSQL & "," & Val(JISYFDW2(15, i))
                             wSQL = wSQL & "," & Val(JISYFDW2(16, i))
                             wSQL = wSQL & ", '" & ToSqlText(JISYFDW2(17, i)) & "'"
-                            wSQL = wSQL & ",'" & ToSqlText(If(w交付税単位費用積算_a27_01.Trim <> "", w交付税単位費用積算_a27_01.Substring(0, 2), "")) & "'"
-                            wSQL = wSQL & ",'" & ToSqlText(If(w交付税単位費用積算_a27_01.Trim <> "", w交付税単位費用積算_a27_01.Substring(2, 2), "")) & "'"
-                            wSQL = wSQL & ",'" & ToSqlText(If(w交付税単位費用積算_a27_01.Trim <> "", w交付税単位費用積算_a27_01.Substring(4, 2), "")) & "'"
+                            wSQL = wSQL & ",'" & ToSqlText(If(w交付税単位費用積算_a27_01.Trim <> "", Mid(w交付税単位費用積算_a27_01, 1, 2), "")) & "'"
+                            wSQL = wSQL & ",'" & ToSqlText(If(w交付税単位費用積算_a27_01.Trim <> "", Mid(w交付税単位費用積算_a27_01, 3, 2), "")) & "'"
+                            wSQL = wSQL & ",'" & ToSqlText(If(w交付税単位費用積算_a27_01.Trim <> "", Mid(w交付税単位費用積算_a27_01, 5, 2), "")) & "'"
 
                             If w西暦.Trim <> "" And w交付税単位費用積算_a27_01.Trim <> "" Then   ' 	2019/7/19
                                 wSQL = wSQL & ", '" & ToSqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度西暦 & "' AND 区分=2 AND CD='" & ToSqlText(w交付税単位費用積算_a27_01.Trim) & "'")) & "'" '2015.4 現在
@@ -459,9 +459,9 @@ Partial Public Class FPDCLASSjH30
                             wSQL = wSQL & "," & Val(JISYFDW2(22, i))
                             wSQL = wSQL & "," & Val(JISYFDW2(23, i))
                             wSQL = wSQL & ", '" & ToSqlText(JISYFDW2(24, i)) & "'"
-                            wSQL = wSQL & ",'" & ToSqlText(If(w交付税単位費用積算_b03_01.Trim <> "", w交付税単位費用積算_b03_01.Substring(0, 2), "")) & "'"
-                            wSQL = wSQL & ",'" & ToSqlText(If(w交付税単位費用積算_b03_01.Trim <> "", w交付税単位費用積算_b03_01.Substring(2, 2), "")) & "'"
-                            wSQL = wSQL & ",'" & ToSqlText(If(w交付税単位費用積算_b03_01.Trim <> "", w交付税単位費用積算_b03_01.Substring(4, 2), "")) & "'"
+                            wSQL = wSQL & ",'" & ToSqlText(If(w交付税単位費用積算_b03_01.Trim <> "", Mid(w交付税単位費用積算_b03_01, 1, 2), "")) & "'"
+                            wSQL = wSQL & ",'" & ToSqlText(If(w交付税単位費用積算_b03_01.Trim <> "", Mid(w交付税単位費用積算_b03_01, 3, 2), "")) & "'"
+                            wSQL = wSQL & ",'" & ToSqlText(If(w交付税単位費用積算_b03_01.Trim <> "", Mid(w交付税単位費用積算_b03_01, 5, 2), "")) & "'"
 
                             If w西暦.Trim <> "" And w交付税単位費用積算_b03_01.Trim <> "" Then   '	2019/7/19
                                 wSQL = wSQL & ", '" & ToSqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度西暦 & "' AND 区分=2 AND CD='" & ToSqlText(w交付税単位費用積算_b03_01.Trim) & "'")) & "'" '2015.4 現在
@@ -477,9 +477,9 @@ Partial Public Class FPDCLASSjH30
                             wSQL = wSQL & "," & Val(JISYFDW2(29, i))
                             wSQL = wSQL & "," & Val(JISYFDW2(30, i))
                             wSQL = wSQL & ", '" & ToSqlText(JISYFDW2(31, i)) & "'"
-                            wSQL = wSQL & ",'" & ToSqlText(If(w交付税単位費用積算_b07_01.Trim <> "", w交付税単位費用積算_b07_01.Substring(0, 2), "")) & "'"
-                            wSQL = wSQL & ",'" & ToSqlText(If(w交付税単位費用積算_b07_01.Trim <> "", w交付税単位費用積算_b07_01.Substring(2, 2), "")) & "'"
-                            wSQL = wSQL & ",'" & ToSqlText(If(w交付税単位費用積算_b07_01.Trim <> "", w交付税単位費用積算_b07_01.Substring(4, 2), "")) & "'"
+                            wSQL = wSQL & ",'" & ToSqlText(If(w交付税単位費用積算_b07_01.Trim <> "", Mid(w交付税単位費用積算_b07_01, 1, 2), "")) & "'"
+                            wSQL = wSQL & ",'" & ToSqlText(If(w交付税単位費用積算_b07_01.Trim <> "", Mid(w交付税単位費用積算_b07_01, 3, 2), "")) & "'"
+                            wSQL = wSQL & ",'" & ToSqlText(If(w交付税単位費用積算_b07_01.Trim <> "", Mid(w交付税単位費用積算_b07_01, 5, 2), "")) & "'"
 
                             If w西暦.Trim <> "" And w交付税単位費用積算_b07_01.Trim <> "" Then    '2019/7/19
                                 wSQL = wSQL & ", '" & ToSqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度西暦 & "' AND 区分=2 AND CD='" & ToSqlText(w交付税単位費用積算_b07_01.Trim) & "'")) & "'" '2015.4 現在
@@ -495,9 +495,9 @@ Partial Public Class FPDCLASSjH30
                             wSQL = wSQL & "," & Val(JISYFDW2(36, i))
                             wSQL = wSQL & "," & Val(JISYFDW2(37, i))
                             wSQL = wSQL & ", '" & ToSqlText(JISYFDW2(38, i)) & "'"
-                            wSQL = wSQL & ",'" & ToSqlText(If(w交付税単位費用積算_c11_01.Trim <> "", w交付税単位費用積算_c11_01.Substring(0, 2), "")) & "'"
-                            wSQL = wSQL & ",'" & ToSqlText(If(w交付税単位費用積算_c11_01.Trim <> "", w交付税単位費用積算_c11_01.Substring(2, 2), "")) & "'"
-                            wSQL = wSQL & ",'" & ToSqlText(If(w交付税単位費用積算_c11_01.Trim <> "", w交付税単位費用積算_c11_01.Substring(4, 2), "")) & "'"
+                            wSQL = wSQL & ",'" & ToSqlText(If(w交付税単位費用積算_c11_01.Trim <> "", Mid(w交付税単位費用積算_c11_01, 1, 2), "")) & "'"
+                            wSQL = wSQL & ",'" & ToSqlText(If(w交付税単位費用積算_c11_01.Trim <> "", Mid(w交付税単位費用積算_c11_01, 3, 2), "")) & "'"
+                            wSQL = wSQL & ",'" & ToSqlText(If(w交付税単位費用積算_c11_01.Trim <> "", Mid(w交付税単位費用積算_c11_01, 5, 2), "")) & "'"
 
                             If w西暦.Trim <> "" And w交付税単位費用積算_c11_01.Trim <> "" Then    '2019/7/19
                                 wSQL = wSQL & ", '" & ToSqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度西暦 & "' AND 区分=2 AND CD='" & ToSqlText(w交付税単位費用積算_c11_01.Trim) & "'")) & "'" '2015.4 現在
@@ -513,9 +513,9 @@ Partial Public Class FPDCLASSjH30
                             wSQL = wSQL & "," & Val(w保険者協議会等_計_a26_02_AZ(4))
                             wSQL = wSQL & "," & Val(w保険者協議会等_計_a26_02_AZ(5))
                             wSQL = wSQL & ", '" & ToSqlText(w保険者協議会等_計_a26_02_AZ(6)) & "'"
-                            wSQL = wSQL & ",'" & ToSqlText(If(w交付税単位費用積算_計_a27_02.Trim <> "", w交付税単位費用積算_計_a27_02.Substring(0, 2), "")) & "'"
-                            wSQL = wSQL & ",'" & ToSqlText(If(w交付税単位費用積算_計_a27_02.Trim <> "", w交付税単位費用積算_計_a27_02.Substring(2, 2), "")) & "'"
-                            wSQL = wSQL & ",'" & ToSqlText(If(w交付税単位費用積算_計_a27_02.Trim <> "", w交付税単位費用積算_計_a27_02.Substring(4, 2), "")) & "'"
+                            wSQL = wSQL & ",'" & ToSqlText(If(w交付税単位費用積算_計_a27_02.Trim <> "", Mid(w交付税単位費用積算_計_a27_02, 1, 2), "")) & "'"
+                            wSQL = wSQL & ",'" & ToSqlText(If(w交付税単位費用積算_計_a27_02.Trim <> "", Mid(w交付税単位費用積算_計_a27_02, 3, 2), "")) & "'"
+                            wSQL = wSQL & ",'" & ToSqlText(If(w交付税単位費用積算_計_a27_02.Trim <> "", Mid(w交付税単位費用積算_計_a27_02, 5, 2), "")) & "'"
 
                             If w西暦.Trim <> "" And w交付税単位費用積算_計_a27_02.Trim <> "" Then      '2019/7/19
                                 wSQL = wSQL & ", '" & ToSqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度西暦 & "' AND 区分=2 AND CD='" & ToSqlText(w交付税単位費用積算_計_a27_02.Trim) & "'")) & "'" '2015.4 現在
@@ -530,9 +530,9 @@ Partial Public Class FPDCLASSjH30
                             wSQL = wSQL & "," & Val(w保険者協議会等_計_a26_02_AZ(11))
                             wSQL = wSQL & "," & Val(w保険者協議会等_計_a26_02_AZ(12))
                             wSQL = wSQL & ", '" & ToSqlText(w保険者協議会等_計_a26_02_AZ(13)) & "'"
-                            wSQL = wSQL & ",'" & ToSqlText(If(w交付税単位費用積算_計_b03_02.Trim <> "", w交付税単位費用積算_計_b03_02.Substring(0, 2), "")) & "'"
-                            wSQL = wSQL & ",'" & ToSqlText(If(w交付税単位費用積算_計_b03_02.Trim <> "", w交付税単位費用積算_計_b03_02.Substring(2, 2), "")) & "'"
-                            wSQL = wSQL & ",'" & ToSqlText(If(w交付税単位費用積算_計_b03_02.Trim <> "", w交付税単位費用積算_計_b03_02.Substring(4, 2), "")) & "'"
+                            wSQL = wSQL & ",'" & ToSqlText(If(w交付税単位費用積算_計_b03_02.Trim <> "", Mid(w交付税単位費用積算_計_b03_02, 1, 2), "")) & "'"
+                            wSQL = wSQL & ",'" & ToSqlText(If(w交付税単位費用積算_計_b03_02.Trim <> "", Mid(w交付税単位費用積算_計_b03_02, 3, 2), "")) & "'"
+                            wSQL = wSQL & ",'" & ToSqlText(If(w交付税単位費用積算_計_b03_02.Trim <> "", Mid(w交付税単位費用積算_計_b03_02, 5, 2), "")) & "'"
 
                             If w西暦.Trim <> "" And w交付税単位費用積算_計_b03_02.Trim <> "" Then    ' 	2019/7/19
                                 wSQL = wSQL & ", '" & ToSqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度西暦 & "' AND 区分=2 AND CD='" & ToSqlText(w交付税単位費用積算_計_b03_02.Trim) & "'")) & "'" '2015.4 現在
@@ -548,9 +548,9 @@ Partial Public Class FPDCLASSjH30
                             wSQL = wSQL & "," & Val(w保険者協議会等_計_a26_02_AZ(18))
                             wSQL = wSQL & "," & Val(w保険者協議会等_計_a26_02_AZ(19))
                             wSQL = wSQL & ", '" & ToSqlText(w保険者協議会等_計_a26_02_AZ(20)) & "'"
-                            wSQL = wSQL & ",'" & ToSqlText(If(w交付税単位費用積算_計_b07_02.Trim <> "", w交付税単位費用積算_計_b07_02.Substring(0, 2), "")) & "'"
-                            wSQL = wSQL & ",'" & ToSqlText(If(w交付税単位費用積算_計_b07_02.Trim <> "", w交付税単位費用積算_計_b07_02.Substring(2, 2), "")) & "'"
-                            wSQL = wSQL & ",'" & ToSqlText(If(w交付税単位費用積算_計_b07_02.Trim <> "", w交付税単位費用積算_計_b07_02.Substring(4, 2), "")) & "'"
+                            wSQL = wSQL & ",'" & ToSqlText(If(w交付税単位費用積算_計_b07_02.Trim <> "", Mid(w交付税単位費用積算_計_b07_02, 1, 2), "")) & "'"
+                            wSQL = wSQL & ",'" & ToSqlText(If(w交付税単位費用積算_計_b07_02.Trim <> "", Mid(w交付税単位費用積算_計_b07_02, 3, 2), "")) & "'"
+                            wSQL = wSQL & ",'" & ToSqlText(If(w交付税単位費用積算_計_b07_02.Trim <> "", Mid(w交付税単位費用積算_計_b07_02, 5, 2), "")) & "'"
 
                             If w西暦.Trim <> "" And w交付税単位費用積算_計_b07_02.Trim <> "" Then    ' 	2019/7/19
                                 wSQL = wSQL & ", '" & ToSqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度西暦 & "' AND 区分=2 AND CD='" & ToSqlText(w交付税単位費用積算_計_b07_02.Trim) & "'")) & "'" '2015.4 現在
@@ -565,9 +565,9 @@ Partial Public Class FPDCLASSjH30
                             wSQL = wSQL & "," & Val(w保険者協議会等_計_a26_02_AZ(25))
                             wSQL = wSQL & "," & Val(w保険者協議会等_計_a26_02_AZ(26))
                             wSQL = wSQL & ", '" & ToSqlText(w保険者協議会等_計_a26_02_AZ(27)) & "'"
-                            wSQL = wSQL & ",'" & ToSqlText(If(w交付税単位費用積算_計_c11_02.Trim <> "", w交付税単位費用積算_計_c11_02.Substring(0, 2), "")) & "'"
-                            wSQL = wSQL & ",'" & ToSqlText(If(w交付税単位費用積算_計_c11_02.Trim <> "", w交付税単位費用積算_計_c11_02.Substring(2, 2), "")) & "'"
-                            wSQL = wSQL & ",'" & ToSqlText(If(w交付税単位費用積算_計_c11_02.Trim <> "", w交付税単位費用積算_計_c11_02.Substring(4, 2), "")) & "'"
+                            wSQL = wSQL & ",'" & ToSqlText(If(w交付税単位費用積算_計_c11_02.Trim <> "", Mid(w交付税単位費用積算_計_c11_02, 1, 2), "")) & "'"
+                            wSQL = wSQL & ",'" & ToSqlText(If(w交付税単位費用積算_計_c11_02.Trim <> "", Mid(w交付税単位費用積算_計_c11_02, 3, 2), "")) & "'"
+                            wSQL = wSQL & ",'" & ToSqlText(If(w交付税単位費用積算_計_c11_02.Trim <> "", Mid(w交付税単位費用積算_計_c11_02, 5, 2), "")) & "'"
 
                             If w西暦.Trim <> "" And w交付税単位費用積算_計_c11_02.Trim <> "" Then    ' 	2019/7/19
                                 wSQL = wSQL & ", '" & ToSqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度西暦 & "' AND 区分=2 AND CD='" & ToSqlText(w交付税単位費用積算_計_c11_02.Trim) & "'")) & "'" '2015.4 現在

@@ -80,108 +80,108 @@ Partial Public Class FPDCLASSjH30
                         sSQL = sSQL & ",CHKKEY = '" & pCHKKEY & "'"         '-■内部キー
                         sSQL = sSQL & ",J3021 = " & Val(JISYFDW2(8, i))
                         sSQL = sSQL & ",J3031 = " & Val(JISYFDW2(9, i))
-                        sSQL = sSQL & ",J300101 = '" & JISYFDW2(10, i) & "'"
-                        sSQL = sSQL & ",J300201 = '" & If(l事業評価票保健事業コード.Trim <> "", l事業評価票保健事業コード.Substring(0, 2), "") & "'"
-                        sSQL = sSQL & ",J300301 = '" & If(l事業評価票保健事業コード.Trim <> "", l事業評価票保健事業コード.Substring(2, 2), "") & "'"
-                        sSQL = sSQL & ",J300401 = '" & If(l事業評価票保健事業コード.Trim <> "", l事業評価票保健事業コード.Substring(4, 2), "") & "'"
+                        sSQL = sSQL & ",J300101 = '" & Replace(JISYFDW2(10, i), "'", "''") & "'"
+                        sSQL = sSQL & ",J300201 = '" & If(l事業評価票保健事業コード.Trim <> "", Mid(l事業評価票保健事業コード, 1, 2).Replace("'", "''"), "") & "'"
+                        sSQL = sSQL & ",J300301 = '" & If(l事業評価票保健事業コード.Trim <> "", Mid(l事業評価票保健事業コード, 3, 2).Replace("'", "''"), "") & "'"
+                        sSQL = sSQL & ",J300401 = '" & If(l事業評価票保健事業コード.Trim <> "", Mid(l事業評価票保健事業コード, 5, 2).Replace("'", "''"), "") & "'"
                         If town7.Trim <> "" And l事業評価票保健事業コード.Trim <> "" Then
-                            sSQL = sSQL & ",J304001 = '" & Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l事業評価票保健事業コード.Trim & "'") & "'"
+                            sSQL = sSQL & ",J304001 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l事業評価票保健事業コード.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             sSQL = sSQL & ",J304001 = ''"
                         End If
                         sSQL = sSQL & ",J304101 = " & Val(JISYFDW2(11, i))
                         sSQL = sSQL & ",J304401 = " & (Val(JISYFDW2(12, i)) / 10 ^ 5)
                         sSQL = sSQL & ",J304501 = " & Val(JISYFDW2(13, i))
-                        sSQL = sSQL & ",J300102 = '" & JISYFDW2(14, i) & "'"
-                        sSQL = sSQL & ",J300202 = '" & If(l事業評価票保健事業区分.Trim <> "", l事業評価票保健事業区分.Substring(0, 2), "") & "'"
-                        sSQL = sSQL & ",J300302 = '" & If(l事業評価票保健事業区分.Trim <> "", l事業評価票保健事業区分.Substring(2, 2), "") & "'"
-                        sSQL = sSQL & ",J300402 = '" & If(l事業評価票保健事業区分.Trim <> "", l事業評価票保健事業区分.Substring(4, 2), "") & "'"
+                        sSQL = sSQL & ",J300102 = '" & Replace(JISYFDW2(14, i), "'", "''") & "'"
+                        sSQL = sSQL & ",J300202 = '" & If(l事業評価票保健事業区分.Trim <> "", Mid(l事業評価票保健事業区分, 1, 2).Replace("'", "''"), "") & "'"
+                        sSQL = sSQL & ",J300302 = '" & If(l事業評価票保健事業区分.Trim <> "", Mid(l事業評価票保健事業区分, 3, 2).Replace("'", "''"), "") & "'"
+                        sSQL = sSQL & ",J300402 = '" & If(l事業評価票保健事業区分.Trim <> "", Mid(l事業評価票保健事業区分, 5, 2).Replace("'", "''"), "") & "'"
                         If town7.Trim <> "" And l事業評価票保健事業区分.Trim <> "" Then
-                            sSQL = sSQL & ",J304002 = '" & Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l事業評価票保健事業区分.Trim & "'") & "'"
+                            sSQL = sSQL & ",J304002 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l事業評価票保健事業区分.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             sSQL = sSQL & ",J304002 = ''"
                         End If
                         sSQL = sSQL & ",J304102 = " & Val(JISYFDW2(15, i))
                         sSQL = sSQL & ",J304402 = " & (Val(JISYFDW2(16, i)) / 10 ^ 5)
                         sSQL = sSQL & ",J304502 = " & Val(JISYFDW2(17, i))
-                        sSQL = sSQL & ",J300103 = '" & JISYFDW2(18, i) & "'"
-                        sSQL = sSQL & ",J300203 = '" & If(l事業評価票健康増進事業コード.Trim <> "", l事業評価票健康増進事業コード.Substring(0, 2), "") & "'"
-                        sSQL = sSQL & ",J300303 = '" & If(l事業評価票健康増進事業コード.Trim <> "", l事業評価票健康増進事業コード.Substring(2, 2), "") & "'"
-                        sSQL = sSQL & ",J300403 = '" & If(l事業評価票健康増進事業コード.Trim <> "", l事業評価票健康増進事業コード.Substring(4, 2), "") & "'"
+                        sSQL = sSQL & ",J300103 = '" & Replace(JISYFDW2(18, i), "'", "''") & "'"
+                        sSQL = sSQL & ",J300203 = '" & If(l事業評価票健康増進事業コード.Trim <> "", Mid(l事業評価票健康増進事業コード, 1, 2).Replace("'", "''"), "") & "'"
+                        sSQL = sSQL & ",J300303 = '" & If(l事業評価票健康増進事業コード.Trim <> "", Mid(l事業評価票健康増進事業コード, 3, 2).Replace("'", "''"), "") & "'"
+                        sSQL = sSQL & ",J300403 = '" & If(l事業評価票健康増進事業コード.Trim <> "", Mid(l事業評価票健康増進事業コード, 5, 2).Replace("'", "''"), "") & "'"
                         If town7.Trim <> "" And l事業評価票健康増進事業コード.Trim <> "" Then
-                            sSQL = sSQL & ",J304003 = '" & Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l事業評価票健康増進事業コード.Trim & "'") & "'"
+                            sSQL = sSQL & ",J304003 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l事業評価票健康増進事業コード.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             sSQL = sSQL & ",J304003 = ''"
                         End If
                         sSQL = sSQL & ",J304103 = " & Val(JISYFDW2(19, i))
                         sSQL = sSQL & ",J304403 = " & (Val(JISYFDW2(20, i)) / 10 ^ 5)
                         sSQL = sSQL & ",J304503 = " & Val(JISYFDW2(21, i))
-                        sSQL = sSQL & ",J300104 = '" & JISYFDW2(22, i) & "'"
-                        sSQL = sSQL & ",J300204 = '" & If(l事業評価票中長期目標疾患.Trim <> "", l事業評価票中長期目標疾患.Substring(0, 2), "") & "'"
-                        sSQL = sSQL & ",J300304 = '" & If(l事業評価票中長期目標疾患.Trim <> "", l事業評価票中長期目標疾患.Substring(2, 2), "") & "'"
-                        sSQL = sSQL & ",J300404 = '" & If(l事業評価票中長期目標疾患.Trim <> "", l事業評価票中長期目標疾患.Substring(4, 2), "") & "'"
+                        sSQL = sSQL & ",J300104 = '" & Replace(JISYFDW2(22, i), "'", "''") & "'"
+                        sSQL = sSQL & ",J300204 = '" & If(l事業評価票中長期目標疾患.Trim <> "", Mid(l事業評価票中長期目標疾患, 1, 2).Replace("'", "''"), "") & "'"
+                        sSQL = sSQL & ",J300304 = '" & If(l事業評価票中長期目標疾患.Trim <> "", Mid(l事業評価票中長期目標疾患, 3, 2).Replace("'", "''"), "") & "'"
+                        sSQL = sSQL & ",J300404 = '" & If(l事業評価票中長期目標疾患.Trim <> "", Mid(l事業評価票中長期目標疾患, 5, 2).Replace("'", "''"), "") & "'"
                         If town7.Trim <> "" And l事業評価票中長期目標疾患.Trim <> "" Then
-                            sSQL = sSQL & ",J304004 = '" & Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l事業評価票中長期目標疾患.Trim & "'") & "'"
+                            sSQL = sSQL & ",J304004 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l事業評価票中長期目標疾患.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             sSQL = sSQL & ",J304004 = ''"
                         End If
                         sSQL = sSQL & ",J304104 = " & Val(JISYFDW2(23, i))
                         sSQL = sSQL & ",J304404 = " & (Val(JISYFDW2(24, i)) / 10 ^ 5)
                         sSQL = sSQL & ",J304504 = " & Val(JISYFDW2(25, i))
-                        sSQL = sSQL & ",J300105 = '" & JISYFDW2(26, i) & "'"
-                        sSQL = sSQL & ",J300205 = '" & If(l事業内容別ＤＡＴＡ計A.Trim <> "", l事業内容別ＤＡＴＡ計A.Substring(0, 2), "") & "'"
-                        sSQL = sSQL & ",J300305 = '" & If(l事業内容別ＤＡＴＡ計A.Trim <> "", l事業内容別ＤＡＴＡ計A.Substring(2, 2), "") & "'"
-                        sSQL = sSQL & ",J300405 = '" & If(l事業内容別ＤＡＴＡ計A.Trim <> "", l事業内容別ＤＡＴＡ計A.Substring(4, 2), "") & "'"
+                        sSQL = sSQL & ",J300105 = '" & Replace(JISYFDW2(26, i), "'", "''") & "'"
+                        sSQL = sSQL & ",J300205 = '" & If(l事業内容別ＤＡＴＡ計A.Trim <> "", Mid(l事業内容別ＤＡＴＡ計A, 1, 2).Replace("'", "''"), "") & "'"
+                        sSQL = sSQL & ",J300305 = '" & If(l事業内容別ＤＡＴＡ計A.Trim <> "", Mid(l事業内容別ＤＡＴＡ計A, 3, 2).Replace("'", "''"), "") & "'"
+                        sSQL = sSQL & ",J300405 = '" & If(l事業内容別ＤＡＴＡ計A.Trim <> "", Mid(l事業内容別ＤＡＴＡ計A, 5, 2).Replace("'", "''"), "") & "'"
                         If town7.Trim <> "" And l事業内容別ＤＡＴＡ計A.Trim <> "" Then
-                            sSQL = sSQL & ",J304005 = '" & Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l事業内容別ＤＡＴＡ計A.Trim & "'") & "'"
+                            sSQL = sSQL & ",J304005 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l事業内容別ＤＡＴＡ計A.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             sSQL = sSQL & ",J304005 = ''"
                         End If
                         sSQL = sSQL & ",J304105 = " & Val(JISYFDW2(27, i))
                         sSQL = sSQL & ",J304405 = " & (Val(JISYFDW2(28, i)) / 10 ^ 5)
                         sSQL = sSQL & ",J304505 = " & Val(JISYFDW2(29, i))
-                        sSQL = sSQL & ",J300106 = '" & JISYFDW2(30, i) & "'"
-                        sSQL = sSQL & ",J300206 = '" & If(l事業内容別ＤＡＴＡ計B.Trim <> "", l事業内容別ＤＡＴＡ計B.Substring(0, 2), "") & "'"
-                        sSQL = sSQL & ",J300306 = '" & If(l事業内容別ＤＡＴＡ計B.Trim <> "", l事業内容別ＤＡＴＡ計B.Substring(2, 2), "") & "'"
-                        sSQL = sSQL & ",J300406 = '" & If(l事業内容別ＤＡＴＡ計B.Trim <> "", l事業内容別ＤＡＴＡ計B.Substring(4, 2), "") & "'"
+                        sSQL = sSQL & ",J300106 = '" & Replace(JISYFDW2(30, i), "'", "''") & "'"
+                        sSQL = sSQL & ",J300206 = '" & If(l事業内容別ＤＡＴＡ計B.Trim <> "", Mid(l事業内容別ＤＡＴＡ計B, 1, 2).Replace("'", "''"), "") & "'"
+                        sSQL = sSQL & ",J300306 = '" & If(l事業内容別ＤＡＴＡ計B.Trim <> "", Mid(l事業内容別ＤＡＴＡ計B, 3, 2).Replace("'", "''"), "") & "'"
+                        sSQL = sSQL & ",J300406 = '" & If(l事業内容別ＤＡＴＡ計B.Trim <> "", Mid(l事業内容別ＤＡＴＡ計B, 5, 2).Replace("'", "''"), "") & "'"
                         If town7.Trim <> "" And l事業内容別ＤＡＴＡ計B.Trim <> "" Then
-                            sSQL = sSQL & ",J304006 = '" & Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l事業内容別ＤＡＴＡ計B.Trim & "'") & "'"
+                            sSQL = sSQL & ",J304006 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l事業内容別ＤＡＴＡ計B.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             sSQL = sSQL & ",J304006 = ''"
                         End If
                         sSQL = sSQL & ",J304106 = " & Val(JISYFDW2(31, i))
                         sSQL = sSQL & ",J304406 = " & (Val(JISYFDW2(32, i)) / 10 ^ 5)
                         sSQL = sSQL & ",J304506 = " & Val(JISYFDW2(33, i))
-                        sSQL = sSQL & ",J300107 = '" & JISYFDW2(34, i) & "'"
-                        sSQL = sSQL & ",J300207 = '" & If(l事業内容別ＤＡＴＡ計C.Trim <> "", l事業内容別ＤＡＴＡ計C.Substring(0, 2), "") & "'"
-                        sSQL = sSQL & ",J300307 = '" & If(l事業内容別ＤＡＴＡ計C.Trim <> "", l事業内容別ＤＡＴＡ計C.Substring(2, 2), "") & "'"
-                        sSQL = sSQL & ",J300407 = '" & If(l事業内容別ＤＡＴＡ計C.Trim <> "", l事業内容別ＤＡＴＡ計C.Substring(4, 2), "") & "'"
+                        sSQL = sSQL & ",J300107 = '" & Replace(JISYFDW2(34, i), "'", "''") & "'"
+                        sSQL = sSQL & ",J300207 = '" & If(l事業内容別ＤＡＴＡ計C.Trim <> "", Mid(l事業内容別ＤＡＴＡ計C, 1, 2).Replace("'", "''"), "") & "'"
+                        sSQL = sSQL & ",J300307 = '" & If(l事業内容別ＤＡＴＡ計C.Trim <> "", Mid(l事業内容別ＤＡＴＡ計C, 3, 2).Replace("'", "''"), "") & "'"
+                        sSQL = sSQL & ",J300407 = '" & If(l事業内容別ＤＡＴＡ計C.Trim <> "", Mid(l事業内容別ＤＡＴＡ計C, 5, 2).Replace("'", "''"), "") & "'"
                         If town7.Trim <> "" And l事業内容別ＤＡＴＡ計C.Trim <> "" Then
-                            sSQL = sSQL & ",J304007 = '" & Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l事業内容別ＤＡＴＡ計C.Trim & "'") & "'"
+                            sSQL = sSQL & ",J304007 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l事業内容別ＤＡＴＡ計C.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             sSQL = sSQL & ",J304007 = ''"
                         End If
                         sSQL = sSQL & ",J304107 = " & Val(JISYFDW2(35, i))
                         sSQL = sSQL & ",J304407 = " & (Val(JISYFDW2(36, i)) / 10 ^ 5)
                         sSQL = sSQL & ",J304507 = " & Val(JISYFDW2(37, i))
-                        sSQL = sSQL & ",J300108 = '" & JISYFDW2(38, i) & "'"
-                        sSQL = sSQL & ",J300208 = '" & If(l事業内容別ＤＡＴＡ計D.Trim <> "", l事業内容別ＤＡＴＡ計D.Substring(0, 2), "") & "'"
-                        sSQL = sSQL & ",J300308 = '" & If(l事業内容別ＤＡＴＡ計D.Trim <> "", l事業内容別ＤＡＴＡ計D.Substring(2, 2), "") & "'"
-                        sSQL = sSQL & ",J300408 = '" & If(l事業内容別ＤＡＴＡ計D.Trim <> "", l事業内容別ＤＡＴＡ計D.Substring(4, 2), "") & "'"
+                        sSQL = sSQL & ",J300108 = '" & Replace(JISYFDW2(38, i), "'", "''") & "'"
+                        sSQL = sSQL & ",J300208 = '" & If(l事業内容別ＤＡＴＡ計D.Trim <> "", Mid(l事業内容別ＤＡＴＡ計D, 1, 2).Replace("'", "''"), "") & "'"
+                        sSQL = sSQL & ",J300308 = '" & If(l事業内容別ＤＡＴＡ計D.Trim <> "", Mid(l事業内容別ＤＡＴＡ計D, 3, 2).Replace("'", "''"), "") & "'"
+                        sSQL = sSQL & ",J300408 = '" & If(l事業内容別ＤＡＴＡ計D.Trim <> "", Mid(l事業内容別ＤＡＴＡ計D, 5, 2).Replace("'", "''"), "") & "'"
                         If town7.Trim <> "" And l事業内容別ＤＡＴＡ計D.Trim <> "" Then
-                            sSQL = sSQL & ",J304008 = '" & Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l事業内容別ＤＡＴＡ計D.Trim & "'") & "'"
+                            sSQL = sSQL & ",J304008 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l事業内容別ＤＡＴＡ計D.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             sSQL = sSQL & ",J304008 = ''"
                         End If
                         sSQL = sSQL & ",J304108 = " & Val(JISYFDW2(39, i))
                         sSQL = sSQL & ",J304408 = " & (Val(JISYFDW2(40, i)) / 10 ^ 5)
                         sSQL = sSQL & ",J304508 = " & Val(JISYFDW2(41, i))
-                        sSQL = sSQL & ",J300109 = '" & JISYFDW2(42, i) & "'"
-                        sSQL = sSQL & ",J300209 = '" & If(l事業内容別ＤＡＴＡ計E.Trim <> "", l事業内容別ＤＡＴＡ計E.Substring(0, 2), "") & "'"
-                        sSQL = sSQL & ",J300309 = '" & If(l事業内容別ＤＡＴＡ計E.Trim <> "", l事業内容別ＤＡＴＡ計E.Substring(2, 2), "") & "'"
-                        sSQL = sSQL & ",J300409 = '" & If(l事業内容別ＤＡＴＡ計E.Trim <> "", l事業内容別ＤＡＴＡ計E.Substring(4, 2), "") & "'"
+                        sSQL = sSQL & ",J300109 = '" & Replace(JISYFDW2(42, i), "'", "''") & "'"
+                        sSQL = sSQL & ",J300209 = '" & If(l事業内容別ＤＡＴＡ計E.Trim <> "", Mid(l事業内容別ＤＡＴＡ計E, 1, 2).Replace("'", "''"), "") & "'"
+                        sSQL = sSQL & ",J300309 = '" & If(l事業内容別ＤＡＴＡ計E.Trim <> "", Mid(l事業内容別ＤＡＴＡ計E, 3, 2).Replace("'", "''"), "") & "'"
+                        sSQL = sSQL & ",J300409 = '" & If(l事業内容別ＤＡＴＡ計E.Trim <> "", Mid(l事業内容別ＤＡＴＡ計E, 5, 2).Replace("'", "''"), "") & "'"
                         If town7.Trim <> "" And l事業内容別ＤＡＴＡ計E.Trim <> "" Then
-                            sSQL = sSQL & ",J304009 = '" & Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l事業内容別ＤＡＴＡ計E.Trim & "'") & "'"
+                            sSQL = sSQL & ",J304009 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l事業内容別ＤＡＴＡ計E.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             sSQL = sSQL & ",J304009 = ''"
                         End If
@@ -194,108 +194,108 @@ Partial Public Class FPDCLASSjH30
                         sSQL = sSQL & ",J3215 = " & Val(JISYFDW2(50, i))
                         sSQL = sSQL & ",J4021 = " & Val(ItmDat(0))
                         sSQL = sSQL & ",J4031 = " & Val(ItmDat(1))
-                        sSQL = sSQL & ",J400101 = '" & ItmDat(2) & "'"
-                        sSQL = sSQL & ",J400201 = '" & If(l一覧事業内容.Trim <> "", l一覧事業内容.Substring(0, 2), "") & "'"
-                        sSQL = sSQL & ",J400301 = '" & If(l一覧事業内容.Trim <> "", l一覧事業内容.Substring(2, 2), "") & "'"
-                        sSQL = sSQL & ",J400401 = '" & If(l一覧事業内容.Trim <> "", l一覧事業内容.Substring(4, 2), "") & "'"
+                        sSQL = sSQL & ",J400101 = '" & Replace(ItmDat(2), "'", "''") & "'"
+                        sSQL = sSQL & ",J400201 = '" & If(l一覧事業内容.Trim <> "", Mid(l一覧事業内容, 1, 2).Replace("'", "''"), "") & "'"
+                        sSQL = sSQL & ",J400301 = '" & If(l一覧事業内容.Trim <> "", Mid(l一覧事業内容, 3, 2).Replace("'", "''"), "") & "'"
+                        sSQL = sSQL & ",J400401 = '" & If(l一覧事業内容.Trim <> "", Mid(l一覧事業内容, 5, 2).Replace("'", "''"), "") & "'"
                         If town7.Trim <> "" And l一覧事業内容.Trim <> "" Then
-                            sSQL = sSQL & ",J404001 = '" & Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l一覧事業内容.Trim & "'") & "'"
+                            sSQL = sSQL & ",J404001 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l一覧事業内容.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             sSQL = sSQL & ",J404001 = ''"
                         End If
                         sSQL = sSQL & ",J404101 = " & Val(ItmDat(3))
                         sSQL = sSQL & ",J404401 = " & (Val(ItmDat(4)) / 10 ^ 5)
                         sSQL = sSQL & ",J404501 = " & Val(ItmDat(5))
-                        sSQL = sSQL & ",J400102 = '" & ItmDat(6) & "'"
-                        sSQL = sSQL & ",J400202 = '" & If(l一覧事業_サービス及びその内容.Trim <> "", l一覧事業_サービス及びその内容.Substring(0, 2), "") & "'"
-                        sSQL = sSQL & ",J400302 = '" & If(l一覧事業_サービス及びその内容.Trim <> "", l一覧事業_サービス及びその内容.Substring(2, 2), "") & "'"
-                        sSQL = sSQL & ",J400402 = '" & If(l一覧事業_サービス及びその内容.Trim <> "", l一覧事業_サービス及びその内容.Substring(4, 2), "") & "'"
+                        sSQL = sSQL & ",J400102 = '" & Replace(ItmDat(6), "'", "''") & "'"
+                        sSQL = sSQL & ",J400202 = '" & If(l一覧事業_サービス及びその内容.Trim <> "", Mid(l一覧事業_サービス及びその内容, 1, 2).Replace("'", "''"), "") & "'"
+                        sSQL = sSQL & ",J400302 = '" & If(l一覧事業_サービス及びその内容.Trim <> "", Mid(l一覧事業_サービス及びその内容, 3, 2).Replace("'", "''"), "") & "'"
+                        sSQL = sSQL & ",J400402 = '" & If(l一覧事業_サービス及びその内容.Trim <> "", Mid(l一覧事業_サービス及びその内容, 5, 2).Replace("'", "''"), "") & "'"
                         If town7.Trim <> "" And l一覧事業_サービス及びその内容.Trim <> "" Then
-                            sSQL = sSQL & ",J404002 = '" & Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l一覧事業_サービス及びその内容.Trim & "'") & "'"
+                            sSQL = sSQL & ",J404002 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l一覧事業_サービス及びその内容.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             sSQL = sSQL & ",J404002 = ''"
                         End If
                         sSQL = sSQL & ",J404102 = " & Val(ItmDat(7))
                         sSQL = sSQL & ",J404402 = " & (Val(ItmDat(8)) / 10 ^ 5)
                         sSQL = sSQL & ",J404502 = " & Val(ItmDat(9))
-                        sSQL = sSQL & ",J400103 = '" & ItmDat(10) & "'"
-                        sSQL = sSQL & ",J400203 = '" & If(l一覧その他仕事始めの朝食.Trim <> "", l一覧その他仕事始めの朝食.Substring(0, 2), "") & "'"
-                        sSQL = sSQL & ",J400303 = '" & If(l一覧その他仕事始めの朝食.Trim <> "", l一覧その他仕事始めの朝食.Substring(2, 2), "") & "'"
-                        sSQL = sSQL & ",J400403 = '" & If(l一覧その他仕事始めの朝食.Trim <> "", l一覧その他仕事始めの朝食.Substring(4, 2), "") & "'"
+                        sSQL = sSQL & ",J400103 = '" & Replace(ItmDat(10), "'", "''") & "'"
+                        sSQL = sSQL & ",J400203 = '" & If(l一覧その他仕事始めの朝食.Trim <> "", Mid(l一覧その他仕事始めの朝食, 1, 2).Replace("'", "''"), "") & "'"
+                        sSQL = sSQL & ",J400303 = '" & If(l一覧その他仕事始めの朝食.Trim <> "", Mid(l一覧その他仕事始めの朝食, 3, 2).Replace("'", "''"), "") & "'"
+                        sSQL = sSQL & ",J400403 = '" & If(l一覧その他仕事始めの朝食.Trim <> "", Mid(l一覧その他仕事始めの朝食, 5, 2).Replace("'", "''"), "") & "'"
                         If town7.Trim <> "" And l一覧その他仕事始めの朝食.Trim <> "" Then
-                            sSQL = sSQL & ",J404003 = '" & Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l一覧その他仕事始めの朝食.Trim & "'") & "'"
+                            sSQL = sSQL & ",J404003 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l一覧その他仕事始めの朝食.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             sSQL = sSQL & ",J404003 = ''"
                         End If
                         sSQL = sSQL & ",J404103 = " & Val(ItmDat(11))
                         sSQL = sSQL & ",J404403 = " & (Val(ItmDat(12)) / 10 ^ 5)
                         sSQL = sSQL & ",J404503 = " & Val(ItmDat(13))
-                        sSQL = sSQL & ",J400104 = '" & ItmDat(14) & "'"
-                        sSQL = sSQL & ",J400204 = '" & If(l一覧その他睡眠による休養.Trim <> "", l一覧その他睡眠による休養.Substring(0, 2), "") & "'"
-                        sSQL = sSQL & ",J400304 = '" & If(l一覧その他睡眠による休養.Trim <> "", l一覧その他睡眠による休養.Substring(2, 2), "") & "'"
-                        sSQL = sSQL & ",J400404 = '" & If(l一覧その他睡眠による休養.Trim <> "", l一覧その他睡眠による休養.Substring(4, 2), "") & "'"
+                        sSQL = sSQL & ",J400104 = '" & Replace(ItmDat(14), "'", "''") & "'"
+                        sSQL = sSQL & ",J400204 = '" & If(l一覧その他睡眠による休養.Trim <> "", Mid(l一覧その他睡眠による休養, 1, 2).Replace("'", "''"), "") & "'"
+                        sSQL = sSQL & ",J400304 = '" & If(l一覧その他睡眠による休養.Trim <> "", Mid(l一覧その他睡眠による休養, 3, 2).Replace("'", "''"), "") & "'"
+                        sSQL = sSQL & ",J400404 = '" & If(l一覧その他睡眠による休養.Trim <> "", Mid(l一覧その他睡眠による休養, 5, 2).Replace("'", "''"), "") & "'"
                         If town7.Trim <> "" And l一覧その他睡眠による休養.Trim <> "" Then
-                            sSQL = sSQL & ",J404004 = '" & Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l一覧その他睡眠による休養.Trim & "'") & "'"
+                            sSQL = sSQL & ",J404004 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l一覧その他睡眠による休養.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             sSQL = sSQL & ",J404004 = ''"
                         End If
                         sSQL = sSQL & ",J404104 = " & Val(ItmDat(15))
                         sSQL = sSQL & ",J404404 = " & (Val(ItmDat(16)) / 10 ^ 5)
                         sSQL = sSQL & ",J404504 = " & Val(ItmDat(17))
-                        sSQL = sSQL & ",J400105 = '" & ItmDat(18) & "'"
-                        sSQL = sSQL & ",J400205 = '" & If(l一覧その他禁煙.Trim <> "", l一覧その他禁煙.Substring(0, 2), "") & "'"
-                        sSQL = sSQL & ",J400305 = '" & If(l一覧その他禁煙.Trim <> "", l一覧その他禁煙.Substring(2, 2), "") & "'"
-                        sSQL = sSQL & ",J400405 = '" & If(l一覧その他禁煙.Trim <> "", l一覧その他禁煙.Substring(4, 2), "") & "'"
+                        sSQL = sSQL & ",J400105 = '" & Replace(ItmDat(18), "'", "''") & "'"
+                        sSQL = sSQL & ",J400205 = '" & If(l一覧その他禁煙.Trim <> "", Mid(l一覧その他禁煙, 1, 2).Replace("'", "''"), "") & "'"
+                        sSQL = sSQL & ",J400305 = '" & If(l一覧その他禁煙.Trim <> "", Mid(l一覧その他禁煙, 3, 2).Replace("'", "''"), "") & "'"
+                        sSQL = sSQL & ",J400405 = '" & If(l一覧その他禁煙.Trim <> "", Mid(l一覧その他禁煙, 5, 2).Replace("'", "''"), "") & "'"
                         If town7.Trim <> "" And l一覧その他禁煙.Trim <> "" Then
-                            sSQL = sSQL & ",J404005 = '" & Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l一覧その他禁煙.Trim & "'") & "'"
+                            sSQL = sSQL & ",J404005 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l一覧その他禁煙.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             sSQL = sSQL & ",J404005 = ''"
                         End If
                         sSQL = sSQL & ",J404105 = " & Val(ItmDat(19))
                         sSQL = sSQL & ",J404405 = " & (Val(ItmDat(20)) / 10 ^ 5)
                         sSQL = sSQL & ",J404505 = " & Val(ItmDat(21))
-                        sSQL = sSQL & ",J400106 = '" & ItmDat(22) & "'"
-                        sSQL = sSQL & ",J400206 = '" & If(l一覧その他歯の健康.Trim <> "", l一覧その他歯の健康.Substring(0, 2), "") & "'"
-                        sSQL = sSQL & ",J400306 = '" & If(l一覧その他歯の健康.Trim <> "", l一覧その他歯の健康.Substring(2, 2), "") & "'"
-                        sSQL = sSQL & ",J400406 = '" & If(l一覧その他歯の健康.Trim <> "", l一覧その他歯の健康.Substring(4, 2), "") & "'"
+                        sSQL = sSQL & ",J400106 = '" & Replace(ItmDat(22), "'", "''") & "'"
+                        sSQL = sSQL & ",J400206 = '" & If(l一覧その他歯の健康.Trim <> "", Mid(l一覧その他歯の健康, 1, 2).Replace("'", "''"), "") & "'"
+                        sSQL = sSQL & ",J400306 = '" & If(l一覧その他歯の健康.Trim <> "", Mid(l一覧その他歯の健康, 3, 2).Replace("'", "''"), "") & "'"
+                        sSQL = sSQL & ",J400406 = '" & If(l一覧その他歯の健康.Trim <> "", Mid(l一覧その他歯の健康, 5, 2).Replace("'", "''"), "") & "'"
                         If town7.Trim <> "" And l一覧その他歯の健康.Trim <> "" Then
-                            sSQL = sSQL & ",J404006 = '" & Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l一覧その他歯の健康.Trim & "'") & "'"
+                            sSQL = sSQL & ",J404006 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l一覧その他歯の健康.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             sSQL = sSQL & ",J404006 = ''"
                         End If
                         sSQL = sSQL & ",J404106 = " & Val(ItmDat(23))
                         sSQL = sSQL & ",J404406 = " & (Val(ItmDat(24)) / 10 ^ 5)
                         sSQL = sSQL & ",J404506 = " & Val(ItmDat(25))
-                        sSQL = sSQL & ",J400107 = '" & ItmDat(26) & "'"
-                        sSQL = sSQL & ",J400207 = '" & If(l一覧その他飲酒.Trim <> "", l一覧その他飲酒.Substring(0, 2), "") & "'"
-                        sSQL = sSQL & ",J400307 = '" & If(l一覧その他飲酒.Trim <> "", l一覧その他飲酒.Substring(2, 2), "") & "'"
-                        sSQL = sSQL & ",J400407 = '" & If(l一覧その他飲酒.Trim <> "", l一覧その他飲酒.Substring(4, 2), "") & "'"
+                        sSQL = sSQL & ",J400107 = '" & Replace(ItmDat(26), "'", "''") & "'"
+                        sSQL = sSQL & ",J400207 = '" & If(l一覧その他飲酒.Trim <> "", Mid(l一覧その他飲酒, 1, 2).Replace("'", "''"), "") & "'"
+                        sSQL = sSQL & ",J400307 = '" & If(l一覧その他飲酒.Trim <> "", Mid(l一覧その他飲酒, 3, 2).Replace("'", "''"), "") & "'"
+                        sSQL = sSQL & ",J400407 = '" & If(l一覧その他飲酒.Trim <> "", Mid(l一覧その他飲酒, 5, 2).Replace("'", "''"), "") & "'"
                         If town7.Trim <> "" And l一覧その他飲酒.Trim <> "" Then
-                            sSQL = sSQL & ",J404007 = '" & Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l一覧その他飲酒.Trim & "'") & "'"
+                            sSQL = sSQL & ",J404007 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l一覧その他飲酒.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             sSQL = sSQL & ",J404007 = ''"
                         End If
                         sSQL = sSQL & ",J404107 = " & Val(ItmDat(27))
                         sSQL = sSQL & ",J404407 = " & (Val(ItmDat(28)) / 10 ^ 5)
                         sSQL = sSQL & ",J404507 = " & Val(ItmDat(29))
-                        sSQL = sSQL & ",J400108 = '" & ItmDat(30) & "'"
-                        sSQL = sSQL & ",J400208 = '" & If(l一覧その他運動習慣.Trim <> "", l一覧その他運動習慣.Substring(0, 2), "") & "'"
-                        sSQL = sSQL & ",J400308 = '" & If(l一覧その他運動習慣.Trim <> "", l一覧その他運動習慣.Substring(2, 2), "") & "'"
-                        sSQL = sSQL & ",J400408 = '" & If(l一覧その他運動習慣.Trim <> "", l一覧その他運動習慣.Substring(4, 2), "") & "'"
+                        sSQL = sSQL & ",J400108 = '" & Replace(ItmDat(30), "'", "''") & "'"
+                        sSQL = sSQL & ",J400208 = '" & If(l一覧その他運動習慣.Trim <> "", Mid(l一覧その他運動習慣, 1, 2).Replace("'", "''"), "") & "'"
+                        sSQL = sSQL & ",J400308 = '" & If(l一覧その他運動習慣.Trim <> "", Mid(l一覧その他運動習慣, 3, 2).Replace("'", "''"), "") & "'"
+                        sSQL = sSQL & ",J400408 = '" & If(l一覧その他運動習慣.Trim <> "", Mid(l一覧その他運動習慣, 5, 2).Replace("'", "''"), "") & "'"
                         If town7.Trim <> "" And l一覧その他運動習慣.Trim <> "" Then
-                            sSQL = sSQL & ",J404008 = '" & Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l一覧その他運動習慣.Trim & "'") & "'"
+                            sSQL = sSQL & ",J404008 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l一覧その他運動習慣.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             sSQL = sSQL & ",J404008 = ''"
                         End If
                         sSQL = sSQL & ",J404108 = " & Val(ItmDat(31))
                         sSQL = sSQL & ",J404408 = " & (Val(ItmDat(32)) / 10 ^ 5)
                         sSQL = sSQL & ",J404508 = " & Val(ItmDat(33))
-                        sSQL = sSQL & ",J400109 = '" & ItmDat(34) & "'"
-                        sSQL = sSQL & ",J400209 = '" & If(l一覧その他３食きちんと食べる.Trim <> "", l一覧その他３食きちんと食べる.Substring(0, 2), "") & "'"
-                        sSQL = sSQL & ",J400309 = '" & If(l一覧その他３食きちんと食べる.Trim <> "", l一覧その他３食きちんと食べる.Substring(2, 2), "") & "'"
-                        sSQL = sSQL & ",J400409 = '" & If(l一覧その他３食きちんと食べる.Trim <> "", l一覧その他３食きちんと食べる.Substring(4, 2), "") & "'"
+                        sSQL = sSQL & ",J400109 = '" & Replace(ItmDat(34), "'", "''") & "'"
+                        sSQL = sSQL & ",J400209 = '" & If(l一覧その他３食きちんと食べる.Trim <> "", Mid(l一覧その他３食きちんと食べる, 1, 2).Replace("'", "''"), "") & "'"
+                        sSQL = sSQL & ",J400309 = '" & If(l一覧その他３食きちんと食べる.Trim <> "", Mid(l一覧その他３食きちんと食べる, 3, 2).Replace("'", "''"), "") & "'"
+                        sSQL = sSQL & ",J400409 = '" & If(l一覧その他３食きちんと食べる.Trim <> "", Mid(l一覧その他３食きちんと食べる, 5, 2).Replace("'", "''"), "") & "'"
                         If town7.Trim <> "" And l一覧その他３食きちんと食べる.Trim <> "" Then
-                            sSQL = sSQL & ",J404009 = '" & Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l一覧その他３食きちんと食べる.Trim & "'") & "'"
+                            sSQL = sSQL & ",J404009 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l一覧その他３食きちんと食べる.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             sSQL = sSQL & ",J404009 = ''"
                         End If
@@ -504,12 +504,12 @@ Partial Public Class FPDCLASSjH30
                             sSQL = sSQL & "," & Val(JISYFDW2(8, i))
                             sSQL = sSQL & "," & Val(JISYFDW2(9, i))
 
-                            sSQL = sSQL & ", '" & JISYFDW2(10, i) & "'"
-                            sSQL = sSQL & ",'" & If(l事業評価票保健事業コード.Trim <> "", l事業評価票保健事業コード.Substring(0, 2), "") & "'"
-                            sSQL = sSQL & ",'" & If(l事業評価票保健事業コード.Trim <> "", l事業評価票保健事業コード.Substring(2, 2), "") & "'"
-                            sSQL = sSQL & ",'" & If(l事業評価票保健事業コード.Trim <> "", l事業評価票保健事業コード.Substring(4, 2), "") & "'"
+                            sSQL = sSQL & ", '" & Replace(JISYFDW2(10, i), "'", "''") & "'"
+                            sSQL = sSQL & ",'" & If(l事業評価票保健事業コード.Trim <> "", Mid(l事業評価票保健事業コード, 1, 2).Replace("'", "''"), "") & "'"
+                            sSQL = sSQL & ",'" & If(l事業評価票保健事業コード.Trim <> "", Mid(l事業評価票保健事業コード, 3, 2).Replace("'", "''"), "") & "'"
+                            sSQL = sSQL & ",'" & If(l事業評価票保健事業コード.Trim <> "", Mid(l事業評価票保健事業コード, 5, 2).Replace("'", "''"), "") & "'"
                             If town7.Trim <> "" And l事業評価票保健事業コード.Trim <> "" Then
-                                sSQL = sSQL & ", '" & Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l事業評価票保健事業コード.Trim & "'") & "'"
+                                sSQL = sSQL & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l事業評価票保健事業コード.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 sSQL = sSQL & ",''"
                             End If
@@ -517,12 +517,12 @@ Partial Public Class FPDCLASSjH30
                             sSQL = sSQL & "," & (Val(JISYFDW2(12, i)) / 10 ^ 5)
                             sSQL = sSQL & "," & Val(JISYFDW2(13, i))
 
-                            sSQL = sSQL & ", '" & JISYFDW2(14, i) & "'"
-                            sSQL = sSQL & ",'" & If(l事業評価票保健事業区分.Trim <> "", l事業評価票保健事業区分.Substring(0, 2), "") & "'"
-                            sSQL = sSQL & ",'" & If(l事業評価票保健事業区分.Trim <> "", l事業評価票保健事業区分.Substring(2, 2), "") & "'"
-                            sSQL = sSQL & ",'" & If(l事業評価票保健事業区分.Trim <> "", l事業評価票保健事業区分.Substring(4, 2), "") & "'"
+                            sSQL = sSQL & ", '" & Replace(JISYFDW2(14, i), "'", "''") & "'"
+                            sSQL = sSQL & ",'" & If(l事業評価票保健事業区分.Trim <> "", Mid(l事業評価票保健事業区分, 1, 2).Replace("'", "''"), "") & "'"
+                            sSQL = sSQL & ",'" & If(l事業評価票保健事業区分.Trim <> "", Mid(l事業評価票保健事業区分, 3, 2).Replace("'", "''"), "") & "'"
+                            sSQL = sSQL & ",'" & If(l事業評価票保健事業区分.Trim <> "", Mid(l事業評価票保健事業区分, 5, 2).Replace("'", "''"), "") & "'"
                             If town7.Trim <> "" And l事業評価票保健事業区分.Trim <> "" Then
-                                sSQL = sSQL & ", '" & Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l事業評価票保健事業区分.Trim & "'") & "'"
+                                sSQL = sSQL & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l事業評価票保健事業区分.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 sSQL = sSQL & ",''"
                             End If
@@ -530,12 +530,12 @@ Partial Public Class FPDCLASSjH30
                             sSQL = sSQL & "," & (Val(JISYFDW2(16, i)) / 10 ^ 5)
                             sSQL = sSQL & "," & Val(JISYFDW2(17, i))
 
-                            sSQL = sSQL & ", '" & JISYFDW2(18, i) & "'"
-                            sSQL = sSQL & ",'" & If(l事業評価票健康増進事業コード.Trim <> "", l事業評価票健康増進事業コード.Substring(0, 2), "") & "'"
-                            sSQL = sSQL & ",'" & If(l事業評価票健康増進事業コード.Trim <> "", l事業評価票健康増進事業コード.Substring(2, 2), "") & "'"
-                            sSQL = sSQL & ",'" & If(l事業評価票健康増進事業コード.Trim <> "", l事業評価票健康増進事業コード.Substring(4, 2), "") & "'"
+                            sSQL = sSQL & ", '" & Replace(JISYFDW2(18, i), "'", "''") & "'"
+                            sSQL = sSQL & ",'" & If(l事業評価票健康増進事業コード.Trim <> "", Mid(l事業評価票健康増進事業コード, 1, 2).Replace("'", "''"), "") & "'"
+                            sSQL = sSQL & ",'" & If(l事業評価票健康増進事業コード.Trim <> "", Mid(l事業評価票健康増進事業コード, 3, 2).Replace("'", "''"), "") & "'"
+                            sSQL = sSQL & ",'" & If(l事業評価票健康増進事業コード.Trim <> "", Mid(l事業評価票健康増進事業コード, 5, 2).Replace("'", "''"), "") & "'"
                             If town7.Trim <> "" And l事業評価票健康増進事業コード.Trim <> "" Then
-                                sSQL = sSQL & ", '" & Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l事業評価票健康増進事業コード.Trim & "'") & "'"
+                                sSQL = sSQL & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l事業評価票健康増進事業コード.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 sSQL = sSQL & ",''"
                             End If
@@ -543,12 +543,12 @@ Partial Public Class FPDCLASSjH30
                             sSQL = sSQL & "," & (Val(JISYFDW2(20, i)) / 10 ^ 5)
                             sSQL = sSQL & "," & Val(JISYFDW2(21, i))
 
-                            sSQL = sSQL & ", '" & JISYFDW2(22, i) & "'"
-                            sSQL = sSQL & ",'" & If(l事業評価票中長期目標疾患.Trim <> "", l事業評価票中長期目標疾患.Substring(0, 2), "") & "'"
-                            sSQL = sSQL & ",'" & If(l事業評価票中長期目標疾患.Trim <> "", l事業評価票中長期目標疾患.Substring(2, 2), "") & "'"
-                            sSQL = sSQL & ",'" & If(l事業評価票中長期目標疾患.Trim <> "", l事業評価票中長期目標疾患.Substring(4, 2), "") & "'"
+                            sSQL = sSQL & ", '" & Replace(JISYFDW2(22, i), "'", "''") & "'"
+                            sSQL = sSQL & ",'" & If(l事業評価票中長期目標疾患.Trim <> "", Mid(l事業評価票中長期目標疾患, 1, 2).Replace("'", "''"), "") & "'"
+                            sSQL = sSQL & ",'" & If(l事業評価票中長期目標疾患.Trim <> "", Mid(l事業評価票中長期目標疾患, 3, 2).Replace("'", "''"), "") & "'"
+                            sSQL = sSQL & ",'" & If(l事業評価票中長期目標疾患.Trim <> "", Mid(l事業評価票中長期目標疾患, 5, 2).Replace("'", "''"), "") & "'"
                             If town7.Trim <> "" And l事業評価票中長期目標疾患.Trim <> "" Then
-                                sSQL = sSQL & ", '" & Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l事業評価票中長期目標疾患.Trim & "'") & "'"
+                                sSQL = sSQL & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l事業評価票中長期目標疾患.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 sSQL = sSQL & ",''"
                             End If
@@ -556,12 +556,12 @@ Partial Public Class FPDCLASSjH30
                             sSQL = sSQL & "," & (Val(JISYFDW2(24, i)) / 10 ^ 5)
                             sSQL = sSQL & "," & Val(JISYFDW2(25, i))
 
-                            sSQL = sSQL & ", '" & JISYFDW2(26, i) & "'"
-                            sSQL = sSQL & ",'" & If(l事業内容別ＤＡＴＡ計A.Trim <> "", l事業内容別ＤＡＴＡ計A.Substring(0, 2), "") & "'"
-                            sSQL = sSQL & ",'" & If(l事業内容別ＤＡＴＡ計A.Trim <> "", l事業内容別ＤＡＴＡ計A.Substring(2, 2), "") & "'"
-                            sSQL = sSQL & ",'" & If(l事業内容別ＤＡＴＡ計A.Trim <> "", l事業内容別ＤＡＴＡ計A.Substring(4, 2), "") & "'"
+                            sSQL = sSQL & ", '" & Replace(JISYFDW2(26, i), "'", "''") & "'"
+                            sSQL = sSQL & ",'" & If(l事業内容別ＤＡＴＡ計A.Trim <> "", Mid(l事業内容別ＤＡＴＡ計A, 1, 2).Replace("'", "''"), "") & "'"
+                            sSQL = sSQL & ",'" & If(l事業内容別ＤＡＴＡ計A.Trim <> "", Mid(l事業内容別ＤＡＴＡ計A, 3, 2).Replace("'", "''"), "") & "'"
+                            sSQL = sSQL & ",'" & If(l事業内容別ＤＡＴＡ計A.Trim <> "", Mid(l事業内容別ＤＡＴＡ計A, 5, 2).Replace("'", "''"), "") & "'"
                             If town7.Trim <> "" And l事業内容別ＤＡＴＡ計A.Trim <> "" Then
-                                sSQL = sSQL & ", '" & Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l事業内容別ＤＡＴＡ計A.Trim & "'") & "'"
+                                sSQL = sSQL & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l事業内容別ＤＡＴＡ計A.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 sSQL = sSQL & ",''"
                             End If
@@ -569,12 +569,12 @@ Partial Public Class FPDCLASSjH30
                             sSQL = sSQL & "," & (Val(JISYFDW2(28, i)) / 10 ^ 5)
                             sSQL = sSQL & "," & Val(JISYFDW2(29, i))
 
-                            sSQL = sSQL & ", '" & JISYFDW2(30, i) & "'"
-                            sSQL = sSQL & ",'" & If(l事業内容別ＤＡＴＡ計B.Trim <> "", l事業内容別ＤＡＴＡ計B.Substring(0, 2), "") & "'"
-                            sSQL = sSQL & ",'" & If(l事業内容別ＤＡＴＡ計B.Trim <> "", l事業内容別ＤＡＴＡ計B.Substring(2, 2), "") & "'"
-                            sSQL = sSQL & ",'" & If(l事業内容別ＤＡＴＡ計B.Trim <> "", l事業内容別ＤＡＴＡ計B.Substring(4, 2), "") & "'"
+                            sSQL = sSQL & ", '" & Replace(JISYFDW2(30, i), "'", "''") & "'"
+                            sSQL = sSQL & ",'" & If(l事業内容別ＤＡＴＡ計B.Trim <> "", Mid(l事業内容別ＤＡＴＡ計B, 1, 2).Replace("'", "''"), "") & "'"
+                            sSQL = sSQL & ",'" & If(l事業内容別ＤＡＴＡ計B.Trim <> "", Mid(l事業内容別ＤＡＴＡ計B, 3, 2).Replace("'", "''"), "") & "'"
+                            sSQL = sSQL & ",'" & If(l事業内容別ＤＡＴＡ計B.Trim <> "", Mid(l事業内容別ＤＡＴＡ計B, 5, 2).Replace("'", "''"), "") & "'"
                             If town7.Trim <> "" And l事業内容別ＤＡＴＡ計B.Trim <> "" Then
-                                sSQL = sSQL & ", '" & Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l事業内容別ＤＡＴＡ計B.Trim & "'") & "'"
+                                sSQL = sSQL & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l事業内容別ＤＡＴＡ計B.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 sSQL = sSQL & ",''"
                             End If
@@ -582,12 +582,12 @@ Partial Public Class FPDCLASSjH30
                             sSQL = sSQL & "," & (Val(JISYFDW2(32, i)) / 10 ^ 5)
                             sSQL = sSQL & "," & Val(JISYFDW2(33, i))
 
-                            sSQL = sSQL & ", '" & JISYFDW2(34, i) & "'"
-                            sSQL = sSQL & ",'" & If(l事業内容別ＤＡＴＡ計C.Trim <> "", l事業内容別ＤＡＴＡ計C.Substring(0, 2), "") & "'"
-                            sSQL = sSQL & ",'" & If(l事業内容別ＤＡＴＡ計C.Trim <> "", l事業内容別ＤＡＴＡ計C.Substring(2, 2), "") & "'"
-                            sSQL = sSQL & ",'" & If(l事業内容別ＤＡＴＡ計C.Trim <> "", l事業内容別ＤＡＴＡ計C.Substring(4, 2), "") & "'"
+                            sSQL = sSQL & ", '" & Replace(JISYFDW2(34, i), "'", "''") & "'"
+                            sSQL = sSQL & ",'" & If(l事業内容別ＤＡＴＡ計C.Trim <> "", Mid(l事業内容別ＤＡＴＡ計C, 1, 2).Replace("'", "''"), "") & "'"
+                            sSQL = sSQL & ",'" & If(l事業内容別ＤＡＴＡ計C.Trim <> "", Mid(l事業内容別ＤＡＴＡ計C, 3, 2).Replace("'", "''"), "") & "'"
+                            sSQL = sSQL & ",'" & If(l事業内容別ＤＡＴＡ計C.Trim <> "", Mid(l事業内容別ＤＡＴＡ計C, 5, 2).Replace("'", "''"), "") & "'"
                             If town7.Trim <> "" And l事業内容別ＤＡＴＡ計C.Trim <> "" Then
-                                sSQL = sSQL & ", '" & Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l事業内容別ＤＡＴＡ計C.Trim & "'") & "'"
+                                sSQL = sSQL & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l事業内容別ＤＡＴＡ計C.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 sSQL = sSQL & ",''"
                             End If
@@ -595,12 +595,12 @@ Partial Public Class FPDCLASSjH30
                             sSQL = sSQL & "," & (Val(JISYFDW2(36, i)) / 10 ^ 5)
                             sSQL = sSQL & "," & Val(JISYFDW2(37, i))
 
-                            sSQL = sSQL & ", '" & JISYFDW2(38, i) & "'"
-                            sSQL = sSQL & ",'" & If(l事業内容別ＤＡＴＡ計D.Trim <> "", l事業内容別ＤＡＴＡ計D.Substring(0, 2), "") & "'"
-                            sSQL = sSQL & ",'" & If(l事業内容別ＤＡＴＡ計D.Trim <> "", l事業内容別ＤＡＴＡ計D.Substring(2, 2), "") & "'"
-                            sSQL = sSQL & ",'" & If(l事業内容別ＤＡＴＡ計D.Trim <> "", l事業内容別ＤＡＴＡ計D.Substring(4, 2), "") & "'"
+                            sSQL = sSQL & ", '" & Replace(JISYFDW2(38, i), "'", "''") & "'"
+                            sSQL = sSQL & ",'" & If(l事業内容別ＤＡＴＡ計D.Trim <> "", Mid(l事業内容別ＤＡＴＡ計D, 1, 2).Replace("'", "''"), "") & "'"
+                            sSQL = sSQL & ",'" & If(l事業内容別ＤＡＴＡ計D.Trim <> "", Mid(l事業内容別ＤＡＴＡ計D, 3, 2).Replace("'", "''"), "") & "'"
+                            sSQL = sSQL & ",'" & If(l事業内容別ＤＡＴＡ計D.Trim <> "", Mid(l事業内容別ＤＡＴＡ計D, 5, 2).Replace("'", "''"), "") & "'"
                             If town7.Trim <> "" And l事業内容別ＤＡＴＡ計D.Trim <> "" Then
-                                sSQL = sSQL & ", '" & Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l事業内容別ＤＡＴＡ計D.Trim & "'") & "'"
+                                sSQL = sSQL & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l事業内容別ＤＡＴＡ計D.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 sSQL = sSQL & ",''"
                             End If
@@ -608,12 +608,12 @@ Partial Public Class FPDCLASSjH30
                             sSQL = sSQL & "," & (Val(JISYFDW2(40, i)) / 10 ^ 5)
                             sSQL = sSQL & "," & Val(JISYFDW2(41, i))
 
-                            sSQL = sSQL & ", '" & JISYFDW2(42, i) & "'"
-                            sSQL = sSQL & ",'" & If(l事業内容別ＤＡＴＡ計E.Trim <> "", l事業内容別ＤＡＴＡ計E.Substring(0, 2), "") & "'"
-                            sSQL = sSQL & ",'" & If(l事業内容別ＤＡＴＡ計E.Trim <> "", l事業内容別ＤＡＴＡ計E.Substring(2, 2), "") & "'"
-                            sSQL = sSQL & ",'" & If(l事業内容別ＤＡＴＡ計E.Trim <> "", l事業内容別ＤＡＴＡ計E.Substring(4, 2), "") & "'"
+                            sSQL = sSQL & ", '" & Replace(JISYFDW2(42, i), "'", "''") & "'"
+                            sSQL = sSQL & ",'" & If(l事業内容別ＤＡＴＡ計E.Trim <> "", Mid(l事業内容別ＤＡＴＡ計E, 1, 2).Replace("'", "''"), "") & "'"
+                            sSQL = sSQL & ",'" & If(l事業内容別ＤＡＴＡ計E.Trim <> "", Mid(l事業内容別ＤＡＴＡ計E, 3, 2).Replace("'", "''"), "") & "'"
+                            sSQL = sSQL & ",'" & If(l事業内容別ＤＡＴＡ計E.Trim <> "", Mid(l事業内容別ＤＡＴＡ計E, 5, 2).Replace("'", "''"), "") & "'"
                             If town7.Trim <> "" And l事業内容別ＤＡＴＡ計E.Trim <> "" Then
-                                sSQL = sSQL & ", '" & Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l事業内容別ＤＡＴＡ計E.Trim & "'") & "'"
+                                sSQL = sSQL & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l事業内容別ＤＡＴＡ計E.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 sSQL = sSQL & ",''"
                             End If
@@ -629,12 +629,12 @@ Partial Public Class FPDCLASSjH30
                             sSQL = sSQL & "," & Val(ItmDat(0))
                             sSQL = sSQL & "," & Val(ItmDat(1))
 
-                            sSQL = sSQL & ", '" & ItmDat(2) & "'"
-                            sSQL = sSQL & ",'" & If(l一覧事業内容.Trim <> "", l一覧事業内容.Substring(0, 2), "") & "'"
-                            sSQL = sSQL & ",'" & If(l一覧事業内容.Trim <> "", l一覧事業内容.Substring(2, 2), "") & "'"
-                            sSQL = sSQL & ",'" & If(l一覧事業内容.Trim <> "", l一覧事業内容.Substring(4, 2), "") & "'"
+                            sSQL = sSQL & ", '" & Replace(ItmDat(2), "'", "''") & "'"
+                            sSQL = sSQL & ",'" & If(l一覧事業内容.Trim <> "", Mid(l一覧事業内容, 1, 2).Replace("'", "''"), "") & "'"
+                            sSQL = sSQL & ",'" & If(l一覧事業内容.Trim <> "", Mid(l一覧事業内容, 3, 2).Replace("'", "''"), "") & "'"
+                            sSQL = sSQL & ",'" & If(l一覧事業内容.Trim <> "", Mid(l一覧事業内容, 5, 2).Replace("'", "''"), "") & "'"
                             If town7.Trim <> "" And l一覧事業内容.Trim <> "" Then
-                                sSQL = sSQL & ", '" & Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l一覧事業内容.Trim & "'") & "'"
+                                sSQL = sSQL & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l一覧事業内容.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 sSQL = sSQL & ",''"
                             End If
@@ -642,12 +642,12 @@ Partial Public Class FPDCLASSjH30
                             sSQL = sSQL & "," & (Val(ItmDat(4)) / 10 ^ 5)
                             sSQL = sSQL & "," & Val(ItmDat(5))
 
-                            sSQL = sSQL & ", '" & ItmDat(6) & "'"
-                            sSQL = sSQL & ",'" & If(l一覧事業_サービス及びその内容.Trim <> "", l一覧事業_サービス及びその内容.Substring(0, 2), "") & "'"
-                            sSQL = sSQL & ",'" & If(l一覧事業_サービス及びその内容.Trim <> "", l一覧事業_サービス及びその内容.Substring(2, 2), "") & "'"
-                            sSQL = sSQL & ",'" & If(l一覧事業_サービス及びその内容.Trim <> "", l一覧事業_サービス及びその内容.Substring(4, 2), "") & "'"
+                            sSQL = sSQL & ", '" & Replace(ItmDat(6), "'", "''") & "'"
+                            sSQL = sSQL & ",'" & If(l一覧事業_サービス及びその内容.Trim <> "", Mid(l一覧事業_サービス及びその内容, 1, 2).Replace("'", "''"), "") & "'"
+                            sSQL = sSQL & ",'" & If(l一覧事業_サービス及びその内容.Trim <> "", Mid(l一覧事業_サービス及びその内容, 3, 2).Replace("'", "''"), "") & "'"
+                            sSQL = sSQL & ",'" & If(l一覧事業_サービス及びその内容.Trim <> "", Mid(l一覧事業_サービス及びその内容, 5, 2).Replace("'", "''"), "") & "'"
                             If town7.Trim <> "" And l一覧事業_サービス及びその内容.Trim <> "" Then
-                                sSQL = sSQL & ", '" & Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l一覧事業_サービス及びその内容.Trim & "'") & "'"
+                                sSQL = sSQL & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l一覧事業_サービス及びその内容.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 sSQL = sSQL & ",''"
                             End If
@@ -655,12 +655,12 @@ Partial Public Class FPDCLASSjH30
                             sSQL = sSQL & "," & (Val(ItmDat(8)) / 10 ^ 5)
                             sSQL = sSQL & "," & Val(ItmDat(9))
 
-                            sSQL = sSQL & ", '" & ItmDat(10) & "'"
-                            sSQL = sSQL & ",'" & If(l一覧その他仕事始めの朝食.Trim <> "", l一覧その他仕事始めの朝食.Substring(0, 2), "") & "'"
-                            sSQL = sSQL & ",'" & If(l一覧その他仕事始めの朝食.Trim <> "", l一覧その他仕事始めの朝食.Substring(2, 2), "") & "'"
-                            sSQL = sSQL & ",'" & If(l一覧その他仕事始めの朝食.Trim <> "", l一覧その他仕事始めの朝食.Substring(4, 2), "") & "'"
+                            sSQL = sSQL & ", '" & Replace(ItmDat(10), "'", "''") & "'"
+                            sSQL = sSQL & ",'" & If(l一覧その他仕事始めの朝食.Trim <> "", Mid(l一覧その他仕事始めの朝食, 1, 2).Replace("'", "''"), "") & "'"
+                            sSQL = sSQL & ",'" & If(l一覧その他仕事始めの朝食.Trim <> "", Mid(l一覧その他仕事始めの朝食, 3, 2).Replace("'", "''"), "") & "'"
+                            sSQL = sSQL & ",'" & If(l一覧その他仕事始めの朝食.Trim <> "", Mid(l一覧その他仕事始めの朝食, 5, 2).Replace("'", "''"), "") & "'"
                             If town7.Trim <> "" And l一覧その他仕事始めの朝食.Trim <> "" Then
-                                sSQL = sSQL & ", '" & Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l一覧その他仕事始めの朝食.Trim & "'") & "'"
+                                sSQL = sSQL & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l一覧その他仕事始めの朝食.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 sSQL = sSQL & ",''"
                             End If
@@ -668,12 +668,12 @@ Partial Public Class FPDCLASSjH30
                             sSQL = sSQL & "," & (Val(ItmDat(12)) / 10 ^ 5)
                             sSQL = sSQL & "," & Val(ItmDat(13))
 
-                            sSQL = sSQL & ", '" & ItmDat(14) & "'"
-                            sSQL = sSQL & ",'" & If(l一覧その他睡眠による休養.Trim <> "", l一覧その他睡眠による休養.Substring(0, 2), "") & "'"
-                            sSQL = sSQL & ",'" & If(l一覧その他睡眠による休養.Trim <> "", l一覧その他睡眠による休養.Substring(2, 2), "") & "'"
-                            sSQL = sSQL & ",'" & If(l一覧その他睡眠による休養.Trim <> "", l一覧その他睡眠による休養.Substring(4, 2), "") & "'"
+                            sSQL = sSQL & ", '" & Replace(ItmDat(14), "'", "''") & "'"
+                            sSQL = sSQL & ",'" & If(l一覧その他睡眠による休養.Trim <> "", Mid(l一覧その他睡眠による休養, 1, 2).Replace("'", "''"), "") & "'"
+                            sSQL = sSQL & ",'" & If(l一覧その他睡眠による休養.Trim <> "", Mid(l一覧その他睡眠による休養, 3, 2).Replace("'", "''"), "") & "'"
+                            sSQL = sSQL & ",'" & If(l一覧その他睡眠による休養.Trim <> "", Mid(l一覧その他睡眠による休養, 5, 2).Replace("'", "''"), "") & "'"
                             If town7.Trim <> "" And l一覧その他睡眠による休養.Trim <> "" Then
-                                sSQL = sSQL & ", '" & Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l一覧その他睡眠による休養.Trim & "'") & "'"
+                                sSQL = sSQL & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l一覧その他睡眠による休養.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 sSQL = sSQL & ",''"
                             End If
@@ -681,12 +681,12 @@ Partial Public Class FPDCLASSjH30
                             sSQL = sSQL & "," & (Val(ItmDat(16)) / 10 ^ 5)
                             sSQL = sSQL & "," & Val(ItmDat(17))
 
-                            sSQL = sSQL & ", '" & ItmDat(18) & "'"
-                            sSQL = sSQL & ",'" & If(l一覧その他禁煙.Trim <> "", l一覧その他禁煙.Substring(0, 2), "") & "'"
-                            sSQL = sSQL & ",'" & If(l一覧その他禁煙.Trim <> "", l一覧その他禁煙.Substring(2, 2), "") & "'"
-                            sSQL = sSQL & ",'" & If(l一覧その他禁煙.Trim <> "", l一覧その他禁煙.Substring(4, 2), "") & "'"
+                            sSQL = sSQL & ", '" & Replace(ItmDat(18), "'", "''") & "'"
+                            sSQL = sSQL & ",'" & If(l一覧その他禁煙.Trim <> "", Mid(l一覧その他禁煙, 1, 2).Replace("'", "''"), "") & "'"
+                            sSQL = sSQL & ",'" & If(l一覧その他禁煙.Trim <> "", Mid(l一覧その他禁煙, 3, 2).Replace("'", "''"), "") & "'"
+                            sSQL = sSQL & ",'" & If(l一覧その他禁煙.Trim <> "", Mid(l一覧その他禁煙, 5, 2).Replace("'", "''"), "") & "'"
                             If town7.Trim <> "" And l一覧その他禁煙.Trim <> "" Then
-                                sSQL = sSQL & ", '" & Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l一覧その他禁煙.Trim & "'") & "'"
+                                sSQL = sSQL & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l一覧その他禁煙.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 sSQL = sSQL & ",''"
                             End If
@@ -694,12 +694,12 @@ Partial Public Class FPDCLASSjH30
                             sSQL = sSQL & "," & (Val(ItmDat(20)) / 10 ^ 5)
                             sSQL = sSQL & "," & Val(ItmDat(21))
 
-                            sSQL = sSQL & ", '" & ItmDat(22) & "'"
-                            sSQL = sSQL & ",'" & If(l一覧その他歯の健康.Trim <> "", l一覧その他歯の健康.Substring(0, 2), "") & "'"
-                            sSQL = sSQL & ",'" & If(l一覧その他歯の健康.Trim <> "", l一覧その他歯の健康.Substring(2, 2), "") & "'"
-                            sSQL = sSQL & ",'" & If(l一覧その他歯の健康.Trim <> "", l一覧その他歯の健康.Substring(4, 2), "") & "'"
+                            sSQL = sSQL & ", '" & Replace(ItmDat(22), "'", "''") & "'"
+                            sSQL = sSQL & ",'" & If(l一覧その他歯の健康.Trim <> "", Mid(l一覧その他歯の健康, 1, 2).Replace("'", "''"), "") & "'"
+                            sSQL = sSQL & ",'" & If(l一覧その他歯の健康.Trim <> "", Mid(l一覧その他歯の健康, 3, 2).Replace("'", "''"), "") & "'"
+                            sSQL = sSQL & ",'" & If(l一覧その他歯の健康.Trim <> "", Mid(l一覧その他歯の健康, 5, 2).Replace("'", "''"), "") & "'"
                             If town7.Trim <> "" And l一覧その他歯の健康.Trim <> "" Then
-                                sSQL = sSQL & ", '" & Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l一覧その他歯の健康.Trim & "'") & "'"
+                                sSQL = sSQL & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l一覧その他歯の健康.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 sSQL = sSQL & ",''"
                             End If
@@ -707,12 +707,12 @@ Partial Public Class FPDCLASSjH30
                             sSQL = sSQL & "," & (Val(ItmDat(24)) / 10 ^ 5)
                             sSQL = sSQL & "," & Val(ItmDat(25))
 
-                            sSQL = sSQL & ", '" & ItmDat(26) & "'"
-                            sSQL = sSQL & ",'" & If(l一覧その他飲酒.Trim <> "", l一覧その他飲酒.Substring(0, 2), "") & "'"
-                            sSQL = sSQL & ",'" & If(l一覧その他飲酒.Trim <> "", l一覧その他飲酒.Substring(2, 2), "") & "'"
-                            sSQL = sSQL & ",'" & If(l一覧その他飲酒.Trim <> "", l一覧その他飲酒.Substring(4, 2), "") & "'"
+                            sSQL = sSQL & ", '" & Replace(ItmDat(26), "'", "''") & "'"
+                            sSQL = sSQL & ",'" & If(l一覧その他飲酒.Trim <> "", Mid(l一覧その他飲酒, 1, 2).Replace("'", "''"), "") & "'"
+                            sSQL = sSQL & ",'" & If(l一覧その他飲酒.Trim <> "", Mid(l一覧その他飲酒, 3, 2).Replace("'", "''"), "") & "'"
+                            sSQL = sSQL & ",'" & If(l一覧その他飲酒.Trim <> "", Mid(l一覧その他飲酒, 5, 2).Replace("'", "''"), "") & "'"
                             If town7.Trim <> "" And l一覧その他飲酒.Trim <> "" Then
-                                sSQL = sSQL & ", '" & Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l一覧その他飲酒.Trim & "'") & "'"
+                                sSQL = sSQL & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l一覧その他飲酒.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 sSQL = sSQL & ",''"
                             End If
@@ -720,12 +720,12 @@ Partial Public Class FPDCLASSjH30
                             sSQL = sSQL & "," & (Val(ItmDat(28)) / 10 ^ 5)
                             sSQL = sSQL & "," & Val(ItmDat(29))
 
-                            sSQL = sSQL & ", '" & ItmDat(30) & "'"
-                            sSQL = sSQL & ",'" & If(l一覧その他運動習慣.Trim <> "", l一覧その他運動習慣.Substring(0, 2), "") & "'"
-                            sSQL = sSQL & ",'" & If(l一覧その他運動習慣.Trim <> "", l一覧その他運動習慣.Substring(2, 2), "") & "'"
-                            sSQL = sSQL & ",'" & If(l一覧その他運動習慣.Trim <> "", l一覧その他運動習慣.Substring(4, 2), "") & "'"
+                            sSQL = sSQL & ", '" & Replace(ItmDat(30), "'", "''") & "'"
+                            sSQL = sSQL & ",'" & If(l一覧その他運動習慣.Trim <> "", Mid(l一覧その他運動習慣, 1, 2).Replace("'", "''"), "") & "'"
+                            sSQL = sSQL & ",'" & If(l一覧その他運動習慣.Trim <> "", Mid(l一覧その他運動習慣, 3, 2).Replace("'", "''"), "") & "'"
+                            sSQL = sSQL & ",'" & If(l一覧その他運動習慣.Trim <> "", Mid(l一覧その他運動習慣, 5, 2).Replace("'", "''"), "") & "'"
                             If town7.Trim <> "" And l一覧その他運動習慣.Trim <> "" Then
-                                sSQL = sSQL & ", '" & Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l一覧その他運動習慣.Trim & "'") & "'"
+                                sSQL = sSQL & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l一覧その他運動習慣.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 sSQL = sSQL & ",''"
                             End If
@@ -733,12 +733,12 @@ Partial Public Class FPDCLASSjH30
                             sSQL = sSQL & "," & (Val(ItmDat(32)) / 10 ^ 5)
                             sSQL = sSQL & "," & Val(ItmDat(33))
 
-                            sSQL = sSQL & ", '" & ItmDat(34) & "'"
-                            sSQL = sSQL & ",'" & If(l一覧その他３食きちんと食べる.Trim <> "", l一覧その他３食きちんと食べる.Substring(0, 2), "") & "'"
-                            sSQL = sSQL & ",'" & If(l一覧その他３食きちんと食べる.Trim <> "", l一覧その他３食きちんと食べる.Substring(2, 2), "") & "'"
-                            sSQL = sSQL & ",'" & If(l一覧その他３食きちんと食べる.Trim <> "", l一覧その他３食きちんと食べる.Substring(4, 2), "") & "'"
+                            sSQL = sSQL & ", '" & Replace(ItmDat(34), "'", "''") & "'"
+                            sSQL = sSQL & ",'" & If(l一覧その他３食きちんと食べる.Trim <> "", Mid(l一覧その他３食きちんと食べる, 1, 2).Replace("'", "''"), "") & "'"
+                            sSQL = sSQL & ",'" & If(l一覧その他３食きちんと食べる.Trim <> "", Mid(l一覧その他３食きちんと食べる, 3, 2).Replace("'", "''"), "") & "'"
+                            sSQL = sSQL & ",'" & If(l一覧その他３食きちんと食べる.Trim <> "", Mid(l一覧その他３食きちんと食べる, 5, 2).Replace("'", "''"), "") & "'"
                             If town7.Trim <> "" And l一覧その他３食きちんと食べる.Trim <> "" Then
-                                sSQL = sSQL & ", '" & Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l一覧その他３食きちんと食べる.Trim & "'") & "'"
+                                sSQL = sSQL & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & ad7 & "' AND 区分=2 AND CD='" & l一覧その他３食きちんと食べる.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 sSQL = sSQL & ",''"
                             End If

@@ -45,9 +45,9 @@ Partial Public Class FPDCLASSjH30
 						sSql = sSql & ",J2021 = " & Val(JISYFDW2(8, intI))
 						sSql = sSql & ",J2031 = " & Val(JISYFDW2(9, intI))
 						sSql = sSql & ",J200101 = " & "'" & EscapeSqlText(JISYFDW2(10, intI)) & "'"
-						sSql = sSql & ",J200201 = " & "'" & EscapeSqlText(If(Not w200101.Trim = "", w200101.Substring(0, 2), "")) & "'"
-						sSql = sSql & ",J200301 = " & "'" & EscapeSqlText(If(Not w200101.Trim = "", w200101.Substring(2, 2), "")) & "'"
-						sSql = sSql & ",J200401 = " & "'" & EscapeSqlText(If(Not w200101.Trim = "", w200101.Substring(4, 2), "")) & "'"
+						sSql = sSql & ",J200201 = " & "'" & EscapeSqlText(If(Not w200101.Trim = "", Mid(w200101, 1, 2), "")) & "'"
+						sSql = sSql & ",J200301 = " & "'" & EscapeSqlText(If(Not w200101.Trim = "", Mid(w200101, 3, 2), "")) & "'"
+						sSql = sSql & ",J200401 = " & "'" & EscapeSqlText(If(Not w200101.Trim = "", Mid(w200101, 5, 2), "")) & "'"
 						If Not wNENDO.Trim = "" And Not w200101.Trim = "" Then
 							sSql = sSql & ",J204001 = " & "'" & EscapeSqlText(Refer("附表事業名", "中名称", "NENDO='" & dtJISYFDW & "' AND 区分=2 AND CD='" & EscapeSqlText(w200101.Trim) & "'")) & "'"
 						Else
@@ -57,9 +57,9 @@ Partial Public Class FPDCLASSjH30
 						sSql = sSql & ",J204401 = " & Val(JISYFDW2(12, intI)) / 10 ^ (5)
 						sSql = sSql & ",J204501 = " & Val(JISYFDW2(13, intI))
 						sSql = sSql & ",J200102 = " & "'" & EscapeSqlText(JISYFDW2(14, intI)) & "'"
-						sSql = sSql & ",J200202 = " & "'" & EscapeSqlText(If(Not w200201.Trim = "", w200201.Substring(0, 2), "")) & "'"
-						sSql = sSql & ",J200302 = " & "'" & EscapeSqlText(If(Not w200201.Trim = "", w200201.Substring(2, 2), "")) & "'"
-						sSql = sSql & ",J200402 = " & "'" & EscapeSqlText(If(Not w200201.Trim = "", w200201.Substring(4, 2), "")) & "'"
+						sSql = sSql & ",J200202 = " & "'" & EscapeSqlText(If(Not w200201.Trim = "", Mid(w200201, 1, 2), "")) & "'"
+						sSql = sSql & ",J200302 = " & "'" & EscapeSqlText(If(Not w200201.Trim = "", Mid(w200201, 3, 2), "")) & "'"
+						sSql = sSql & ",J200402 = " & "'" & EscapeSqlText(If(Not w200201.Trim = "", Mid(w200201, 5, 2), "")) & "'"
 						If Not wNENDO.Trim = "" And Not w200201.Trim = "" Then
 							sSql = sSql & ",J204002 = " & "'" & EscapeSqlText(Refer("附表事業名", "中名称", "NENDO='" & dtJISYFDW & "' AND 区分=2 AND CD='" & EscapeSqlText(w200201.Trim) & "'")) & "'"
 						Else
@@ -69,9 +69,9 @@ Partial Public Class FPDCLASSjH30
 						sSql = sSql & ",J204402 = " & Val(JISYFDW2(16, intI)) / 10 ^ (5)
 						sSql = sSql & ",J204502 = " & Val(JISYFDW2(17, intI))
 						sSql = sSql & ",J200103 = " & "'" & EscapeSqlText(JISYFDW2(18, intI)) & "'"
-						sSql = sSql & ",J200203 = " & "'" & EscapeSqlText(If(Not w200301.Trim = "", w200301.Substring(0, 2), "")) & "'"
-						sSql = sSql & ",J200303 = " & "'" & EscapeSqlText(If(Not w200301.Trim = "", w200301.Substring(2, 2), "")) & "'"
-						sSql = sSql & ",J200403 = " & "'" & EscapeSqlText(If(Not w200301.Trim = "", w200301.Substring(4, 2), "")) & "'"
+						sSql = sSql & ",J200203 = " & "'" & EscapeSqlText(If(Not w200301.Trim = "", Mid(w200301, 1, 2), "")) & "'"
+						sSql = sSql & ",J200303 = " & "'" & EscapeSqlText(If(Not w200301.Trim = "", Mid(w200301, 3, 2), "")) & "'"
+						sSql = sSql & ",J200403 = " & "'" & EscapeSqlText(If(Not w200301.Trim = "", Mid(w200301, 5, 2), "")) & "'"
 						If Not wNENDO.Trim = "" And Not w200301.Trim = "" Then
 							sSql = sSql & ",J204003 = " & "'" & EscapeSqlText(Refer("附表事業名", "中名称", "NENDO='" & dtJISYFDW & "' AND 区分=2 AND CD='" & EscapeSqlText(w200301.Trim) & "'")) & "'"
 						Else
@@ -81,9 +81,9 @@ Partial Public Class FPDCLASSjH30
 						sSql = sSql & ",J204403 = " & Val(JISYFDW2(20, intI)) / 10 ^ (5)
 						sSql = sSql & ",J204503 = " & Val(JISYFDW2(21, intI))
 						sSql = sSql & ",J200104 = " & "'" & EscapeSqlText(JISYFDW2(22, intI)) & "'"
-						sSql = sSql & ",J200204 = " & "'" & EscapeSqlText(If(Not w200401.Trim = "", w200401.Substring(0, 2), "")) & "'"
-						sSql = sSql & ",J200304 = " & "'" & EscapeSqlText(If(Not w200401.Trim = "", w200401.Substring(2, 2), "")) & "'"
-						sSql = sSql & ",J200404 = " & "'" & EscapeSqlText(If(Not w200401.Trim = "", w200401.Substring(4, 2), "")) & "'"
+						sSql = sSql & ",J200204 = " & "'" & EscapeSqlText(If(Not w200401.Trim = "", Mid(w200401, 1, 2), "")) & "'"
+						sSql = sSql & ",J200304 = " & "'" & EscapeSqlText(If(Not w200401.Trim = "", Mid(w200401, 3, 2), "")) & "'"
+						sSql = sSql & ",J200404 = " & "'" & EscapeSqlText(If(Not w200401.Trim = "", Mid(w200401, 5, 2), "")) & "'"
 						If Not wNENDO.Trim = "" And Not w200401.Trim = "" Then
 							sSql = sSql & ",J204004 = " & "'" & EscapeSqlText(Refer("附表事業名", "中名称", "NENDO='" & dtJISYFDW & "' AND 区分=2 AND CD='" & EscapeSqlText(w200401.Trim) & "'")) & "'"
 						Else
@@ -93,9 +93,9 @@ Partial Public Class FPDCLASSjH30
 						sSql = sSql & ",J204404 = " & Val(JISYFDW2(24, intI)) / 10 ^ (5)
 						sSql = sSql & ",J204504 = " & Val(JISYFDW2(25, intI))
 						sSql = sSql & ",J200105 = " & "'" & EscapeSqlText(JISYFDW2(26, intI)) & "'"
-						sSql = sSql & ",J200205 = " & "'" & EscapeSqlText(If(Not w200501.Trim = "", w200501.Substring(0, 2), "")) & "'"
-						sSql = sSql & ",J200305 = " & "'" & EscapeSqlText(If(Not w200501.Trim = "", w200501.Substring(2, 2), "")) & "'"
-						sSql = sSql & ",J200405 = " & "'" & EscapeSqlText(If(Not w200501.Trim = "", w200501.Substring(4, 2), "")) & "'"
+						sSql = sSql & ",J200205 = " & "'" & EscapeSqlText(If(Not w200501.Trim = "", Mid(w200501, 1, 2), "")) & "'"
+						sSql = sSql & ",J200305 = " & "'" & EscapeSqlText(If(Not w200501.Trim = "", Mid(w200501, 3, 2), "")) & "'"
+						sSql = sSql & ",J200405 = " & "'" & EscapeSqlText(If(Not w200501.Trim = "", Mid(w200501, 5, 2), "")) & "'"
 						If Not wNENDO.Trim = "" And Not w200501.Trim = "" Then
 							sSql = sSql & ",J204005 = " & "'" & EscapeSqlText(Refer("附表事業名", "中名称", "NENDO='" & dtJISYFDW & "' AND 区分=2 AND CD='" & EscapeSqlText(w200501.Trim) & "'")) & "'"
 						Else
@@ -105,9 +105,9 @@ Partial Public Class FPDCLASSjH30
 						sSql = sSql & ",J204405 = " & Val(JISYFDW2(28, intI)) / 10 ^ (5)
 						sSql = sSql & ",J204505 = " & Val(JISYFDW2(29, intI))
 						sSql = sSql & ",J200106 = " & "'" & EscapeSqlText(JISYFDW2(30, intI)) & "'"
-						sSql = sSql & ",J200206 = " & "'" & EscapeSqlText(If(Not w200601.Trim = "", w200601.Substring(0, 2), "")) & "'"
-						sSql = sSql & ",J200306 = " & "'" & EscapeSqlText(If(Not w200601.Trim = "", w200601.Substring(2, 2), "")) & "'"
-						sSql = sSql & ",J200406 = " & "'" & EscapeSqlText(If(Not w200601.Trim = "", w200601.Substring(4, 2), "")) & "'"
+						sSql = sSql & ",J200206 = " & "'" & EscapeSqlText(If(Not w200601.Trim = "", Mid(w200601, 1, 2), "")) & "'"
+						sSql = sSql & ",J200306 = " & "'" & EscapeSqlText(If(Not w200601.Trim = "", Mid(w200601, 3, 2), "")) & "'"
+						sSql = sSql & ",J200406 = " & "'" & EscapeSqlText(If(Not w200601.Trim = "", Mid(w200601, 5, 2), "")) & "'"
 						If Not wNENDO.Trim = "" And Not w200601.Trim = "" Then
 							sSql = sSql & ",J204006 = " & "'" & EscapeSqlText(Refer("附表事業名", "中名称", "NENDO='" & dtJISYFDW & "' AND 区分=2 AND CD='" & EscapeSqlText(w200601.Trim) & "'")) & "'"
 						Else
@@ -117,9 +117,9 @@ Partial Public Class FPDCLASSjH30
 						sSql = sSql & ",J204406 = " & Val(JISYFDW2(32, intI)) / 10 ^ (5)
 						sSql = sSql & ",J204506 = " & Val(JISYFDW2(33, intI))
 						sSql = sSql & ",J200107 = " & "'" & EscapeSqlText(JISYFDW2(34, intI)) & "'"
-						sSql = sSql & ",J200207 = " & "'" & EscapeSqlText(If(Not w200701.Trim = "", w200701.Substring(0, 2), "")) & "'"
-						sSql = sSql & ",J200307 = " & "'" & EscapeSqlText(If(Not w200701.Trim = "", w200701.Substring(2, 2), "")) & "'"
-						sSql = sSql & ",J200407 = " & "'" & EscapeSqlText(If(Not w200701.Trim = "", w200701.Substring(4, 2), "")) & "'"
+						sSql = sSql & ",J200207 = " & "'" & EscapeSqlText(If(Not w200701.Trim = "", Mid(w200701, 1, 2), "")) & "'"
+						sSql = sSql & ",J200307 = " & "'" & EscapeSqlText(If(Not w200701.Trim = "", Mid(w200701, 3, 2), "")) & "'"
+						sSql = sSql & ",J200407 = " & "'" & EscapeSqlText(If(Not w200701.Trim = "", Mid(w200701, 5, 2), "")) & "'"
 						If Not wNENDO.Trim = "" And Not w200701.Trim = "" Then
 							sSql = sSql & ",J204007 = " & "'" & EscapeSqlText(Refer("附表事業名", "中名称", "NENDO='" & dtJISYFDW & "' AND 区分=2 AND CD='" & EscapeSqlText(w200701.Trim) & "'")) & "'"
 						Else
@@ -129,9 +129,9 @@ Partial Public Class FPDCLASSjH30
 						sSql = sSql & ",J204407 = " & Val(JISYFDW2(36, intI)) / 10 ^ (5)
 						sSql = sSql & ",J204507 = " & Val(JISYFDW2(37, intI))
 						sSql = sSql & ",J200108 = " & "'" & EscapeSqlText(JISYFDW2(38, intI)) & "'"
-						sSql = sSql & ",J200208 = " & "'" & EscapeSqlText(If(Not w200801.Trim = "", w200801.Substring(0, 2), "")) & "'"
-						sSql = sSql & ",J200308 = " & "'" & EscapeSqlText(If(Not w200801.Trim = "", w200801.Substring(2, 2), "")) & "'"
-						sSql = sSql & ",J200408 = " & "'" & EscapeSqlText(If(Not w200801.Trim = "", w200801.Substring(4, 2), "")) & "'"
+						sSql = sSql & ",J200208 = " & "'" & EscapeSqlText(If(Not w200801.Trim = "", Mid(w200801, 1, 2), "")) & "'"
+						sSql = sSql & ",J200308 = " & "'" & EscapeSqlText(If(Not w200801.Trim = "", Mid(w200801, 3, 2), "")) & "'"
+						sSql = sSql & ",J200408 = " & "'" & EscapeSqlText(If(Not w200801.Trim = "", Mid(w200801, 5, 2), "")) & "'"
 						If Not wNENDO.Trim = "" And Not w200801.Trim = "" Then
 							sSql = sSql & ",J204008 = " & "'" & EscapeSqlText(Refer("附表事業名", "中名称", "NENDO='" & dtJISYFDW & "' AND 区分=2 AND CD='" & EscapeSqlText(w200801.Trim) & "'")) & "'"
 						Else
@@ -141,9 +141,9 @@ Partial Public Class FPDCLASSjH30
 						sSql = sSql & ",J204408 = " & Val(JISYFDW2(40, intI)) / 10 ^ (5)
 						sSql = sSql & ",J204508 = " & Val(JISYFDW2(41, intI))
 						sSql = sSql & ",J200109 = " & "'" & EscapeSqlText(JISYFDW2(42, intI)) & "'"
-						sSql = sSql & ",J200209 = " & "'" & EscapeSqlText(If(Not w200901.Trim = "", w200901.Substring(0, 2), "")) & "'"
-						sSql = sSql & ",J200309 = " & "'" & EscapeSqlText(If(Not w200901.Trim = "", w200901.Substring(2, 2), "")) & "'"
-						sSql = sSql & ",J200409 = " & "'" & EscapeSqlText(If(Not w200901.Trim = "", w200901.Substring(4, 2), "")) & "'"
+						sSql = sSql & ",J200209 = " & "'" & EscapeSqlText(If(Not w200901.Trim = "", Mid(w200901, 1, 2), "")) & "'"
+						sSql = sSql & ",J200309 = " & "'" & EscapeSqlText(If(Not w200901.Trim = "", Mid(w200901, 3, 2), "")) & "'"
+						sSql = sSql & ",J200409 = " & "'" & EscapeSqlText(If(Not w200901.Trim = "", Mid(w200901, 5, 2), "")) & "'"
 						If Not wNENDO.Trim = "" And Not w200901.Trim = "" Then
 							sSql = sSql & ",J204009 = " & "'" & EscapeSqlText(Refer("附表事業名", "中名称", "NENDO='" & dtJISYFDW & "' AND 区分=2 AND CD='" & EscapeSqlText(w200901.Trim) & "'")) & "'"
 						Else
@@ -269,9 +269,9 @@ Partial Public Class FPDCLASSjH30
 							sSql = sSql & "," & Val(JISYFDW2(8, intI))
 							sSql = sSql & "," & Val(JISYFDW2(9, intI))
 							sSql = sSql & ", '" & EscapeSqlText(JISYFDW2(10, intI)) & "'"
-							sSql = sSql & ",'" & EscapeSqlText(If(Not w200101.Trim = "", w200101.Substring(0, 2), "")) & "'"
-							sSql = sSql & ",'" & EscapeSqlText(If(Not w200101.Trim = "", w200101.Substring(2, 2), "")) & "'"
-							sSql = sSql & ",'" & EscapeSqlText(If(Not w200101.Trim = "", w200101.Substring(4, 2), "")) & "'"
+							sSql = sSql & ",'" & EscapeSqlText(If(Not w200101.Trim = "", Mid(w200101, 1, 2), "")) & "'"
+							sSql = sSql & ",'" & EscapeSqlText(If(Not w200101.Trim = "", Mid(w200101, 3, 2), "")) & "'"
+							sSql = sSql & ",'" & EscapeSqlText(If(Not w200101.Trim = "", Mid(w200101, 5, 2), "")) & "'"
 							If Not wNENDO.Trim = "" And Not w200101.Trim = "" Then
 								sSql = sSql & ", '" & EscapeSqlText(Refer("附表事業名", "中名称", "NENDO='" & dtJISYFDW & "' AND 区分=2 AND CD='" & EscapeSqlText(w200101.Trim) & "'")) & "'"
 							Else
@@ -281,9 +281,9 @@ Partial Public Class FPDCLASSjH30
 							sSql = sSql & "," & Val(JISYFDW2(12, intI)) / 10 ^ (5)
 							sSql = sSql & "," & Val(JISYFDW2(13, intI))
 							sSql = sSql & ", '" & EscapeSqlText(JISYFDW2(14, intI)) & "'"
-							sSql = sSql & ",'" & EscapeSqlText(If(Not w200201.Trim = "", w200201.Substring(0, 2), "")) & "'"
-							sSql = sSql & ",'" & EscapeSqlText(If(Not w200201.Trim = "", w200201.Substring(2, 2), "")) & "'"
-							sSql = sSql & ",'" & EscapeSqlText(If(Not w200201.Trim = "", w200201.Substring(4, 2), "")) & "'"
+							sSql = sSql & ",'" & EscapeSqlText(If(Not w200201.Trim = "", Mid(w200201, 1, 2), "")) & "'"
+							sSql = sSql & ",'" & EscapeSqlText(If(Not w200201.Trim = "", Mid(w200201, 3, 2), "")) & "'"
+							sSql = sSql & ",'" & EscapeSqlText(If(Not w200201.Trim = "", Mid(w200201, 5, 2), "")) & "'"
 							If Not wNENDO.Trim = "" And Not w200201.Trim = "" Then
 								sSql = sSql & ", '" & EscapeSqlText(Refer("附表事業名", "中名称", "NENDO='" & dtJISYFDW & "' AND 区分=2 AND CD='" & EscapeSqlText(w200201.Trim) & "'")) & "'"
 							Else
@@ -294,9 +294,9 @@ Partial Public Class FPDCLASSjH30
 							sSql = sSql & "," & Val(JISYFDW2(17, intI))
 
 							sSql = sSql & ", '" & EscapeSqlText(JISYFDW2(18, intI)) & "'"
-							sSql = sSql & ",'" & EscapeSqlText(If(Not w200301.Trim = "", w200301.Substring(0, 2), "")) & "'"
-							sSql = sSql & ",'" & EscapeSqlText(If(Not w200301.Trim = "", w200301.Substring(2, 2), "")) & "'"
-							sSql = sSql & ",'" & EscapeSqlText(If(Not w200301.Trim = "", w200301.Substring(4, 2), "")) & "'"
+							sSql = sSql & ",'" & EscapeSqlText(If(Not w200301.Trim = "", Mid(w200301, 1, 2), "")) & "'"
+							sSql = sSql & ",'" & EscapeSqlText(If(Not w200301.Trim = "", Mid(w200301, 3, 2), "")) & "'"
+							sSql = sSql & ",'" & EscapeSqlText(If(Not w200301.Trim = "", Mid(w200301, 5, 2), "")) & "'"
 							If Not wNENDO.Trim = "" And Not w200301.Trim = "" Then
 								sSql = sSql & ", '" & EscapeSqlText(Refer("附表事業名", "中名称", "NENDO='" & dtJISYFDW & "' AND 区分=2 AND CD='" & EscapeSqlText(w200301.Trim) & "'")) & "'"
 							Else
@@ -307,9 +307,9 @@ Partial Public Class FPDCLASSjH30
 							sSql = sSql & "," & Val(JISYFDW2(21, intI))
 
 							sSql = sSql & ", '" & EscapeSqlText(JISYFDW2(22, intI)) & "'"
-							sSql = sSql & ",'" & EscapeSqlText(If(Not w200401.Trim = "", w200401.Substring(0, 2), "")) & "'"
-							sSql = sSql & ",'" & EscapeSqlText(If(Not w200401.Trim = "", w200401.Substring(2, 2), "")) & "'"
-							sSql = sSql & ",'" & EscapeSqlText(If(Not w200401.Trim = "", w200401.Substring(4, 2), "")) & "'"
+							sSql = sSql & ",'" & EscapeSqlText(If(Not w200401.Trim = "", Mid(w200401, 1, 2), "")) & "'"
+							sSql = sSql & ",'" & EscapeSqlText(If(Not w200401.Trim = "", Mid(w200401, 3, 2), "")) & "'"
+							sSql = sSql & ",'" & EscapeSqlText(If(Not w200401.Trim = "", Mid(w200401, 5, 2), "")) & "'"
 							If Not wNENDO.Trim = "" And Not w200401.Trim = "" Then
 								sSql = sSql & ", '" & EscapeSqlText(Refer("附表事業名", "中名称", "NENDO='" & dtJISYFDW & "' AND 区分=2 AND CD='" & EscapeSqlText(w200401.Trim) & "'")) & "'"
 							Else
@@ -320,9 +320,9 @@ Partial Public Class FPDCLASSjH30
 							sSql = sSql & "," & Val(JISYFDW2(25, intI))
 
 							sSql = sSql & ", '" & EscapeSqlText(JISYFDW2(26, intI)) & "'"
-							sSql = sSql & ",'" & EscapeSqlText(If(Not w200501.Trim = "", w200501.Substring(0, 2), "")) & "'"
-							sSql = sSql & ",'" & EscapeSqlText(If(Not w200501.Trim = "", w200501.Substring(2, 2), "")) & "'"
-							sSql = sSql & ",'" & EscapeSqlText(If(Not w200501.Trim = "", w200501.Substring(4, 2), "")) & "'"
+							sSql = sSql & ",'" & EscapeSqlText(If(Not w200501.Trim = "", Mid(w200501, 1, 2), "")) & "'"
+							sSql = sSql & ",'" & EscapeSqlText(If(Not w200501.Trim = "", Mid(w200501, 3, 2), "")) & "'"
+							sSql = sSql & ",'" & EscapeSqlText(If(Not w200501.Trim = "", Mid(w200501, 5, 2), "")) & "'"
 							If Not wNENDO.Trim = "" And Not w200501.Trim = "" Then
 								sSql = sSql & ", '" & EscapeSqlText(Refer("附表事業名", "中名称", "NENDO='" & dtJISYFDW & "' AND 区分=2 AND CD='" & EscapeSqlText(w200501.Trim) & "'")) & "'"
 							Else
@@ -333,9 +333,9 @@ Partial Public Class FPDCLASSjH30
 							sSql = sSql & "," & Val(JISYFDW2(29, intI))
 
 							sSql = sSql & ", '" & EscapeSqlText(JISYFDW2(30, intI)) & "'"
-							sSql = sSql & ",'" & EscapeSqlText(If(Not w200601.Trim = "", w200601.Substring(0, 2), "")) & "'"
-							sSql = sSql & ",'" & EscapeSqlText(If(Not w200601.Trim = "", w200601.Substring(2, 2), "")) & "'"
-							sSql = sSql & ",'" & EscapeSqlText(If(Not w200601.Trim = "", w200601.Substring(4, 2), "")) & "'"
+							sSql = sSql & ",'" & EscapeSqlText(If(Not w200601.Trim = "", Mid(w200601, 1, 2), "")) & "'"
+							sSql = sSql & ",'" & EscapeSqlText(If(Not w200601.Trim = "", Mid(w200601, 3, 2), "")) & "'"
+							sSql = sSql & ",'" & EscapeSqlText(If(Not w200601.Trim = "", Mid(w200601, 5, 2), "")) & "'"
 							If Not wNENDO.Trim = "" And Not w200601.Trim = "" Then
 								sSql = sSql & ", '" & EscapeSqlText(Refer("附表事業名", "中名称", "NENDO='" & dtJISYFDW & "' AND 区分=2 AND CD='" & EscapeSqlText(w200601.Trim) & "'")) & "'"
 							Else
@@ -346,9 +346,9 @@ Partial Public Class FPDCLASSjH30
 							sSql = sSql & "," & Val(JISYFDW2(33, intI))
 
 							sSql = sSql & ", '" & EscapeSqlText(JISYFDW2(34, intI)) & "'"
-							sSql = sSql & ",'" & EscapeSqlText(If(Not w200701.Trim = "", w200701.Substring(0, 2), "")) & "'"
-							sSql = sSql & ",'" & EscapeSqlText(If(Not w200701.Trim = "", w200701.Substring(2, 2), "")) & "'"
-							sSql = sSql & ",'" & EscapeSqlText(If(Not w200701.Trim = "", w200701.Substring(4, 2), "")) & "'"
+							sSql = sSql & ",'" & EscapeSqlText(If(Not w200701.Trim = "", Mid(w200701, 1, 2), "")) & "'"
+							sSql = sSql & ",'" & EscapeSqlText(If(Not w200701.Trim = "", Mid(w200701, 3, 2), "")) & "'"
+							sSql = sSql & ",'" & EscapeSqlText(If(Not w200701.Trim = "", Mid(w200701, 5, 2), "")) & "'"
 							If Not wNENDO.Trim = "" And Not w200701.Trim = "" Then
 								sSql = sSql & ", '" & EscapeSqlText(Refer("附表事業名", "中名称", "NENDO='" & dtJISYFDW & "' AND 区分=2 AND CD='" & EscapeSqlText(w200701.Trim) & "'")) & "'"
 							Else
@@ -359,9 +359,9 @@ Partial Public Class FPDCLASSjH30
 							sSql = sSql & "," & Val(JISYFDW2(37, intI))
 
 							sSql = sSql & ", '" & EscapeSqlText(JISYFDW2(38, intI)) & "'"
-							sSql = sSql & ",'" & EscapeSqlText(If(Not w200801.Trim = "", w200801.Substring(0, 2), "")) & "'"
-							sSql = sSql & ",'" & EscapeSqlText(If(Not w200801.Trim = "", w200801.Substring(2, 2), "")) & "'"
-							sSql = sSql & ",'" & EscapeSqlText(If(Not w200801.Trim = "", w200801.Substring(4, 2), "")) & "'"
+							sSql = sSql & ",'" & EscapeSqlText(If(Not w200801.Trim = "", Mid(w200801, 1, 2), "")) & "'"
+							sSql = sSql & ",'" & EscapeSqlText(If(Not w200801.Trim = "", Mid(w200801, 3, 2), "")) & "'"
+							sSql = sSql & ",'" & EscapeSqlText(If(Not w200801.Trim = "", Mid(w200801, 5, 2), "")) & "'"
 							If Not wNENDO.Trim = "" And Not w200801.Trim = "" Then
 								sSql = sSql & ", '" & EscapeSqlText(Refer("附表事業名", "中名称", "NENDO='" & dtJISYFDW & "' AND 区分=2 AND CD='" & EscapeSqlText(w200801.Trim) & "'")) & "'"
 							Else
@@ -372,9 +372,9 @@ Partial Public Class FPDCLASSjH30
 							sSql = sSql & "," & Val(JISYFDW2(41, intI))
 
 							sSql = sSql & ", '" & EscapeSqlText(JISYFDW2(42, intI)) & "'"
-							sSql = sSql & ",'" & EscapeSqlText(If(Not w200901.Trim = "", w200901.Substring(0, 2), "")) & "'"
-							sSql = sSql & ",'" & EscapeSqlText(If(Not w200901.Trim = "", w200901.Substring(2, 2), "")) & "'"
-							sSql = sSql & ",'" & EscapeSqlText(If(Not w200901.Trim = "", w200901.Substring(4, 2), "")) & "'"
+							sSql = sSql & ",'" & EscapeSqlText(If(Not w200901.Trim = "", Mid(w200901, 1, 2), "")) & "'"
+							sSql = sSql & ",'" & EscapeSqlText(If(Not w200901.Trim = "", Mid(w200901, 3, 2), "")) & "'"
+							sSql = sSql & ",'" & EscapeSqlText(If(Not w200901.Trim = "", Mid(w200901, 5, 2), "")) & "'"
 							If Not wNENDO.Trim = "" And Not w200901.Trim = "" Then
 								sSql = sSql & ", '" & EscapeSqlText(Refer("附表事業名", "中名称", "NENDO='" & dtJISYFDW & "' AND 区分=2 AND CD='" & EscapeSqlText(w200901.Trim) & "'")) & "'"
 							Else

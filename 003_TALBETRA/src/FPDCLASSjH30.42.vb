@@ -60,52 +60,52 @@ Partial Public Class FPDCLASSjH30
                         Text &= ",CHKKEY = '" & g開始時刻 & "'"
                         Text &= ",J3021 = " & Val(JISYFDW2(8, I))
                         Text &= ",J3031 = " & Val(JISYFDW2(9, I))
-                        Text &= ",J300101 = '" & JISYFDW2(10, I) & "'"
-                        Text &= ",J300201 = '" & If(hoken分類.Trim <> "", hoken分類.Substring(0, 2), "") & "'"
-                        Text &= ",J300301 = '" & If(hoken分類.Trim <> "", hoken分類.Substring(2, 2), "") & "'"
-                        Text &= ",J300401 = '" & If(hoken分類.Trim <> "", hoken分類.Substring(4, 2), "") & "'"
+                        Text &= ",J300101 = '" & Replace(JISYFDW2(10, I), "'", "''") & "'"
+                        Text &= ",J300201 = '" & If(hoken分類.Trim <> "", Mid(hoken分類, 1, 2).Replace("'", "''"), "") & "'"
+                        Text &= ",J300301 = '" & If(hoken分類.Trim <> "", Mid(hoken分類, 3, 2).Replace("'", "''"), "") & "'"
+                        Text &= ",J300401 = '" & If(hoken分類.Trim <> "", Mid(hoken分類, 5, 2).Replace("'", "''"), "") & "'"
                         If gyymm.Trim <> "" And hoken分類.Trim <> "" Then
-                            Text &= ",J304001 = '" & Refer("附表事業名", "中名称",
-                                        "NENDO='" & gNENDO & "' AND 区分=2 AND CD='" & hoken分類.Trim & "'") & "'"
+                            Text &= ",J304001 = '" & Replace(Refer("附表事業名", "中名称",
+                                        "NENDO='" & gNENDO & "' AND 区分=2 AND CD='" & hoken分類.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             Text &= ",J304001 = ''"
                         End If
                         Text &= ",J304101 = " & Val(JISYFDW2(11, I))        '"事業名回数"
                         Text &= ",J304401 = " & Val(JISYFDW2(12, I)) / 100000
                         Text &= ",J304501 = " & Val(JISYFDW2(13, I))
-                        Text &= ",J300102 = '" & JISYFDW2(14, I) & "'"
-                        Text &= ",J300202 = '" & If(hoken分類1.Trim <> "", hoken分類1.Substring(0, 2), "") & "'"
-                        Text &= ",J300302 = '" & If(hoken分類1.Trim <> "", hoken分類1.Substring(2, 2), "") & "'"
-                        Text &= ",J300402 = '" & If(hoken分類1.Trim <> "", hoken分類1.Substring(4, 2), "") & "'"
+                        Text &= ",J300102 = '" & Replace(JISYFDW2(14, I), "'", "''") & "'"
+                        Text &= ",J300202 = '" & If(hoken分類1.Trim <> "", Mid(hoken分類1, 1, 2).Replace("'", "''"), "") & "'"
+                        Text &= ",J300302 = '" & If(hoken分類1.Trim <> "", Mid(hoken分類1, 3, 2).Replace("'", "''"), "") & "'"
+                        Text &= ",J300402 = '" & If(hoken分類1.Trim <> "", Mid(hoken分類1, 5, 2).Replace("'", "''"), "") & "'"
                         If gyymm.Trim <> "" And hoken分類1.Trim <> "" Then
-                            Text &= ",J304002 = '" & Refer("附表事業名", "中名称",
-                                    "NENDO='" & gNENDO & "' AND 区分=2 AND CD='" & hoken分類1.Trim & "'") & "'"
+                            Text &= ",J304002 = '" & Replace(Refer("附表事業名", "中名称",
+                                    "NENDO='" & gNENDO & "' AND 区分=2 AND CD='" & hoken分類1.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             Text &= ",J304002 = ''"
                         End If
                         Text &= ",J304102 = " & Val(JISYFDW2(15, I))
                         Text &= ",J304402 = " & Val(JISYFDW2(16, I)) / 100000
                         Text &= ",J304502 = " & Val(JISYFDW2(17, I))
-                        Text &= ",J300103 = '" & JISYFDW2(18, I) & "'"
-                        Text &= ",J300203 = '" & If(hoken分類2.Trim <> "", hoken分類2.Substring(0, 2), "") & "'"
-                        Text &= ",J300303 = '" & If(hoken分類2.Trim <> "", hoken分類2.Substring(2, 2), "") & "'"
-                        Text &= ",J300403 = '" & If(hoken分類2.Trim <> "", hoken分類2.Substring(4, 2), "") & "'"
+                        Text &= ",J300103 = '" & Replace(JISYFDW2(18, I), "'", "''") & "'"
+                        Text &= ",J300203 = '" & If(hoken分類2.Trim <> "", Mid(hoken分類2, 1, 2).Replace("'", "''"), "") & "'"
+                        Text &= ",J300303 = '" & If(hoken分類2.Trim <> "", Mid(hoken分類2, 3, 2).Replace("'", "''"), "") & "'"
+                        Text &= ",J300403 = '" & If(hoken分類2.Trim <> "", Mid(hoken分類2, 5, 2).Replace("'", "''"), "") & "'"
                         If gyymm.Trim <> "" And hoken分類2.Trim <> "" Then
-                            Text &= ",J304003 = '" & Refer("附表事業名", "中名称",
-                                    "NENDO='" & gNENDO & "' AND 区分=2 AND CD='" & hoken分類2.Trim & "'") & "'"
+                            Text &= ",J304003 = '" & Replace(Refer("附表事業名", "中名称",
+                                    "NENDO='" & gNENDO & "' AND 区分=2 AND CD='" & hoken分類2.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             Text &= ",J304003 = ''"
                         End If
                         Text &= ",J304103 = " & Val(JISYFDW2(19, I))
                         Text &= ",J304403 = " & Val(JISYFDW2(20, I)) / 100000
                         Text &= ",J304503 = " & Val(JISYFDW2(21, I))
-                        Text &= ",J300104 = '" & JISYFDW2(22, I) & "'"
-                        Text &= ",J300204 = '" & If(hoken分類3.Trim <> "", hoken分類3.Substring(0, 2), "") & "'"
-                        Text &= ",J300304 = '" & If(hoken分類3.Trim <> "", hoken分類3.Substring(2, 2), "") & "'"
-                        Text &= ",J300404 = '" & If(hoken分類3.Trim <> "", hoken分類3.Substring(4, 2), "") & "'"
+                        Text &= ",J300104 = '" & Replace(JISYFDW2(22, I), "'", "''") & "'"
+                        Text &= ",J300204 = '" & If(hoken分類3.Trim <> "", Mid(hoken分類3, 1, 2).Replace("'", "''"), "") & "'"
+                        Text &= ",J300304 = '" & If(hoken分類3.Trim <> "", Mid(hoken分類3, 3, 2).Replace("'", "''"), "") & "'"
+                        Text &= ",J300404 = '" & If(hoken分類3.Trim <> "", Mid(hoken分類3, 5, 2).Replace("'", "''"), "") & "'"
                         If gyymm.Trim <> "" And hoken分類3.Trim <> "" Then
-                            Text &= ",J304004 = '" & Refer("附表事業名", "中名称",
-                                    "NENDO='" & gNENDO & "' AND 区分=2 AND CD='" & hoken分類3.Trim & "'") & "'"
+                            Text &= ",J304004 = '" & Replace(Refer("附表事業名", "中名称",
+                                    "NENDO='" & gNENDO & "' AND 区分=2 AND CD='" & hoken分類3.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             Text &= ",J304004 = ''"
                         End If
@@ -113,13 +113,13 @@ Partial Public Class FPDCLASSjH30
                         Text &= ",J304404 = " & Val(JISYFDW2(24, I)) / 100000
                         Text &= ",J304504 = " & Val(JISYFDW2(25, I))
 
-                        Text &= ",J300105 = '" & JISYFDW2(26, I) & "'"
-                        Text &= ",J300205 = '" & If(hoken分類4.Trim <> "", hoken分類4.Substring(0, 2), "") & "'"
-                        Text &= ",J300305 = '" & If(hoken分類4.Trim <> "", hoken分類4.Substring(2, 2), "") & "'"
-                        Text &= ",J300405 = '" & If(hoken分類4.Trim <> "", hoken分類4.Substring(4, 2), "") & "'"
+                        Text &= ",J300105 = '" & Replace(JISYFDW2(26, I), "'", "''") & "'"
+                        Text &= ",J300205 = '" & If(hoken分類4.Trim <> "", Mid(hoken分類4, 1, 2).Replace("'", "''"), "") & "'"
+                        Text &= ",J300305 = '" & If(hoken分類4.Trim <> "", Mid(hoken分類4, 3, 2).Replace("'", "''"), "") & "'"
+                        Text &= ",J300405 = '" & If(hoken分類4.Trim <> "", Mid(hoken分類4, 5, 2).Replace("'", "''"), "") & "'"
                         If gyymm.Trim <> "" And hoken分類4.Trim <> "" Then
-                            Text &= ",J304005 = '" & Refer("附表事業名", "中名称",
-                                    "NENDO='" & gNENDO & "' AND 区分=2 AND CD='" & hoken分類4.Trim & "'") & "'"     '"事業名コード4"
+                            Text &= ",J304005 = '" & Replace(Refer("附表事業名", "中名称",
+                                    "NENDO='" & gNENDO & "' AND 区分=2 AND CD='" & hoken分類4.Trim.Replace("'", "''") & "'"), "'", "''") & "'"     '"事業名コード4"
                         Else
                             Text &= ",J304005 = ''"
                         End If
@@ -127,13 +127,13 @@ Partial Public Class FPDCLASSjH30
                         Text &= ",J304405 = " & Val(JISYFDW2(28, I)) / 100000
                         Text &= ",J304505 = " & Val(JISYFDW2(29, I))
 
-                        Text &= ",J300106 = '" & JISYFDW2(30, I) & "'"    '"事業名コード5"
-                        Text &= ",J300206 = '" & If(hoken分類5.Trim <> "", hoken分類5.Substring(0, 2), "") & "'"
-                        Text &= ",J300306 = '" & If(hoken分類5.Trim <> "", hoken分類5.Substring(2, 2), "") & "'"
-                        Text &= ",J300406 = '" & If(hoken分類5.Trim <> "", hoken分類5.Substring(4, 2), "") & "'"
+                        Text &= ",J300106 = '" & Replace(JISYFDW2(30, I), "'", "''") & "'"    '"事業名コード5"
+                        Text &= ",J300206 = '" & If(hoken分類5.Trim <> "", Mid(hoken分類5, 1, 2).Replace("'", "''"), "") & "'"
+                        Text &= ",J300306 = '" & If(hoken分類5.Trim <> "", Mid(hoken分類5, 3, 2).Replace("'", "''"), "") & "'"
+                        Text &= ",J300406 = '" & If(hoken分類5.Trim <> "", Mid(hoken分類5, 5, 2).Replace("'", "''"), "") & "'"
                         If gyymm.Trim <> "" And hoken分類5.Trim <> "" Then
-                            Text &= ",J304006 = '" & Refer("附表事業名", "中名称",
-                                    "NENDO='" & gNENDO & "' AND 区分=2 AND CD='" & hoken分類5.Trim & "'") & "'"     '"事業名コード5"
+                            Text &= ",J304006 = '" & Replace(Refer("附表事業名", "中名称",
+                                    "NENDO='" & gNENDO & "' AND 区分=2 AND CD='" & hoken分類5.Trim.Replace("'", "''") & "'"), "'", "''") & "'"     '"事業名コード5"
                         Else
                             Text &= ",J304006 = ''"
                         End If
@@ -141,13 +141,13 @@ Partial Public Class FPDCLASSjH30
                         Text &= ",J304406 = " & Val(JISYFDW2(32, I)) / 100000
                         Text &= ",J304506 = " & Val(JISYFDW2(33, I))
 
-                        Text &= ",J300107 = '" & JISYFDW2(34, I) & "'"    '"事業名コード6"
-                        Text &= ",J300207 = '" & If(hoken分類6.Trim <> "", hoken分類6.Substring(0, 2), "") & "'"
-                        Text &= ",J300307 = '" & If(hoken分類6.Trim <> "", hoken分類6.Substring(2, 2), "") & "'"
-                        Text &= ",J300407 = '" & If(hoken分類6.Trim <> "", hoken分類6.Substring(4, 2), "") & "'"
+                        Text &= ",J300107 = '" & Replace(JISYFDW2(34, I), "'", "''") & "'"    '"事業名コード6"
+                        Text &= ",J300207 = '" & If(hoken分類6.Trim <> "", Mid(hoken分類6, 1, 2).Replace("'", "''"), "") & "'"
+                        Text &= ",J300307 = '" & If(hoken分類6.Trim <> "", Mid(hoken分類6, 3, 2).Replace("'", "''"), "") & "'"
+                        Text &= ",J300407 = '" & If(hoken分類6.Trim <> "", Mid(hoken分類6, 5, 2).Replace("'", "''"), "") & "'"
                         If gyymm.Trim <> "" And hoken分類6.Trim <> "" Then
-                            Text &= ",J304007 = '" & Refer("附表事業名", "中名称",
-                                    "NENDO='" & gNENDO & "' AND 区分=2 AND CD='" & hoken分類6.Trim & "'") & "'"     '"事業名コード6"
+                            Text &= ",J304007 = '" & Replace(Refer("附表事業名", "中名称",
+                                    "NENDO='" & gNENDO & "' AND 区分=2 AND CD='" & hoken分類6.Trim.Replace("'", "''") & "'"), "'", "''") & "'"     '"事業名コード6"
                         Else
                             Text &= ",J304007 = ''"
                         End If
@@ -155,13 +155,13 @@ Partial Public Class FPDCLASSjH30
                         Text &= ",J304407 = " & Val(JISYFDW2(36, I)) / 100000
                         Text &= ",J304507 = " & Val(JISYFDW2(37, I))
 
-                        Text &= ",J300108 = '" & JISYFDW2(38, I) & "'"    '"事業名コード7"
-                        Text &= ",J300208 = '" & If(hoken分類7.Trim <> "", hoken分類7.Substring(0, 2), "") & "'"
-                        Text &= ",J300308 = '" & If(hoken分類7.Trim <> "", hoken分類7.Substring(2, 2), "") & "'"
-                        Text &= ",J300408 = '" & If(hoken分類7.Trim <> "", hoken分類7.Substring(4, 2), "") & "'"
+                        Text &= ",J300108 = '" & Replace(JISYFDW2(38, I), "'", "''") & "'"    '"事業名コード7"
+                        Text &= ",J300208 = '" & If(hoken分類7.Trim <> "", Mid(hoken分類7, 1, 2).Replace("'", "''"), "") & "'"
+                        Text &= ",J300308 = '" & If(hoken分類7.Trim <> "", Mid(hoken分類7, 3, 2).Replace("'", "''"), "") & "'"
+                        Text &= ",J300408 = '" & If(hoken分類7.Trim <> "", Mid(hoken分類7, 5, 2).Replace("'", "''"), "") & "'"
                         If gyymm.Trim <> "" And hoken分類7.Trim <> "" Then
-                            Text &= ",J304008 = '" & Refer("附表事業名", "中名称",
-                                       "NENDO='" & gNENDO & "' AND 区分=2 AND CD='" & hoken分類7.Trim & "'") & "'"   '"事業名コード7"
+                            Text &= ",J304008 = '" & Replace(Refer("附表事業名", "中名称",
+                                       "NENDO='" & gNENDO & "' AND 区分=2 AND CD='" & hoken分類7.Trim.Replace("'", "''") & "'"), "'", "''") & "'"   '"事業名コード7"
                         Else
                             Text &= ",J304008 = ''"
                         End If
@@ -169,13 +169,13 @@ Partial Public Class FPDCLASSjH30
                         Text &= ",J304408 = " & Val(JISYFDW2(40, I)) / 100000
                         Text &= ",J304508 = " & Val(JISYFDW2(41, I))
 
-                        Text &= ",J300109 = '" & JISYFDW2(42, I) & "'"    '"事業名コード8"
-                        Text &= ",J300209 = '" & If(hoken分類8.Trim <> "", hoken分類8.Substring(0, 2), "") & "'"
-                        Text &= ",J300309 = '" & If(hoken分類8.Trim <> "", hoken分類8.Substring(2, 2), "") & "'"
-                        Text &= ",J300409 = '" & If(hoken分類8.Trim <> "", hoken分類8.Substring(4, 2), "") & "'"
+                        Text &= ",J300109 = '" & Replace(JISYFDW2(42, I), "'", "''") & "'"    '"事業名コード8"
+                        Text &= ",J300209 = '" & If(hoken分類8.Trim <> "", Mid(hoken分類8, 1, 2).Replace("'", "''"), "") & "'"
+                        Text &= ",J300309 = '" & If(hoken分類8.Trim <> "", Mid(hoken分類8, 3, 2).Replace("'", "''"), "") & "'"
+                        Text &= ",J300409 = '" & If(hoken分類8.Trim <> "", Mid(hoken分類8, 5, 2).Replace("'", "''"), "") & "'"
                         If gyymm.Trim <> "" And hoken分類8.Trim <> "" Then
-                            Text &= ",J304009 = '" & Refer("附表事業名", "中名称",
-                                    "NENDO='" & gNENDO & "' AND 区分=2 AND CD='" & hoken分類8.Trim & "'") & "'"     '"事業名コード8"
+                            Text &= ",J304009 = '" & Replace(Refer("附表事業名", "中名称",
+                                    "NENDO='" & gNENDO & "' AND 区分=2 AND CD='" & hoken分類8.Trim.Replace("'", "''") & "'"), "'", "''") & "'"     '"事業名コード8"
                         Else
                             Text &= ",J304009 = ''"
                         End If
@@ -317,13 +317,13 @@ Partial Public Class FPDCLASSjH30
                             Text &= ",'" & g開始時刻 & "'"
                             Text &= "," & Val(JISYFDW2(8, I))                   '（介護）変更表示
                             Text &= "," & Val(JISYFDW2(9, I))                   '（高額介護）変更表示
-                            Text &= ", '" & JISYFDW2(10, I) & "'"               '"事業名コード"
-                            Text &= ",'" & If(hoken分類.Trim <> "", hoken分類.Substring(0, 2), "") & "'"
-                            Text &= ",'" & If(hoken分類.Trim <> "", hoken分類.Substring(2, 2), "") & "'"
-                            Text &= ",'" & If(hoken分類.Trim <> "", hoken分類.Substring(4, 2), "") & "'"
+                            Text &= ", '" & Replace(JISYFDW2(10, I), "'", "''") & "'"               '"事業名コード"
+                            Text &= ",'" & If(hoken分類.Trim <> "", Mid(hoken分類, 1, 2).Replace("'", "''"), "") & "'"
+                            Text &= ",'" & If(hoken分類.Trim <> "", Mid(hoken分類, 3, 2).Replace("'", "''"), "") & "'"
+                            Text &= ",'" & If(hoken分類.Trim <> "", Mid(hoken分類, 5, 2).Replace("'", "''"), "") & "'"
                             If gyymm.Trim <> "" And hoken分類.Trim <> "" Then
-                                Text &= ", '" & Refer("附表事業名", "中名称",
-                                            "NENDO='" & gNENDO & "' AND 区分=2 AND CD='" & hoken分類.Trim & "'") & "'"
+                                Text &= ", '" & Replace(Refer("附表事業名", "中名称",
+                                            "NENDO='" & gNENDO & "' AND 区分=2 AND CD='" & hoken分類.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                                 '"事業名コード"
                             Else
                                 Text &= ",''"
@@ -332,13 +332,13 @@ Partial Public Class FPDCLASSjH30
                             Text &= "," & Val(JISYFDW2(12, I)) / 100000 '"事業名費用額"
                             Text &= "," & Val(JISYFDW2(13, I))          '"事業名件数"
 
-                            Text &= ", '" & JISYFDW2(14, I) & "'"               '"事業名コード１"
-                            Text &= ",'" & If(hoken分類1.Trim <> "", hoken分類1.Substring(0, 2), "") & "'"
-                            Text &= ",'" & If(hoken分類1.Trim <> "", hoken分類1.Substring(2, 2), "") & "'"
-                            Text &= ",'" & If(hoken分類1.Trim <> "", hoken分類1.Substring(4, 2), "") & "'"
+                            Text &= ", '" & Replace(JISYFDW2(14, I), "'", "''") & "'"               '"事業名コード１"
+                            Text &= ",'" & If(hoken分類1.Trim <> "", Mid(hoken分類1, 1, 2).Replace("'", "''"), "") & "'"
+                            Text &= ",'" & If(hoken分類1.Trim <> "", Mid(hoken分類1, 3, 2).Replace("'", "''"), "") & "'"
+                            Text &= ",'" & If(hoken分類1.Trim <> "", Mid(hoken分類1, 5, 2).Replace("'", "''"), "") & "'"
                             If gyymm.Trim <> "" And hoken分類1.Trim <> "" Then
-                                Text &= ", '" & Refer("附表事業名", "中名称",
-                                       "NENDO='" & gNENDO & "' AND 区分=2 AND CD='" & hoken分類1.Trim & "'") & "'"   '"事業名コード１"
+                                Text &= ", '" & Replace(Refer("附表事業名", "中名称",
+                                       "NENDO='" & gNENDO & "' AND 区分=2 AND CD='" & hoken分類1.Trim.Replace("'", "''") & "'"), "'", "''") & "'"   '"事業名コード１"
                             Else
                                 Text &= ",''"
                             End If
@@ -347,13 +347,13 @@ Partial Public Class FPDCLASSjH30
                             Text &= "," & Val(JISYFDW2(16, I)) / 100000 '"事業名費用額１"
                             Text &= "," & Val(JISYFDW2(17, I)) '"事業名件数１"
 
-                            Text &= ", '" & JISYFDW2(18, I) & "'"      '"事業名コード２"
-                            Text &= ",'" & If(hoken分類2.Trim <> "", hoken分類2.Substring(0, 2), "") & "'"
-                            Text &= ",'" & If(hoken分類2.Trim <> "", hoken分類2.Substring(2, 2), "") & "'"
-                            Text &= ",'" & If(hoken分類2.Trim <> "", hoken分類2.Substring(4, 2), "") & "'"
+                            Text &= ", '" & Replace(JISYFDW2(18, I), "'", "''") & "'"      '"事業名コード２"
+                            Text &= ",'" & If(hoken分類2.Trim <> "", Mid(hoken分類2, 1, 2).Replace("'", "''"), "") & "'"
+                            Text &= ",'" & If(hoken分類2.Trim <> "", Mid(hoken分類2, 3, 2).Replace("'", "''"), "") & "'"
+                            Text &= ",'" & If(hoken分類2.Trim <> "", Mid(hoken分類2, 5, 2).Replace("'", "''"), "") & "'"
                             If gyymm.Trim <> "" And hoken分類2.Trim <> "" Then
-                                Text &= ", '" & Refer("附表事業名", "中名称",
-                                    "NENDO='" & gNENDO & "' AND 区分=2 AND CD='" & hoken分類2.Trim & "'") & "'"     '"事業名コード２"
+                                Text &= ", '" & Replace(Refer("附表事業名", "中名称",
+                                    "NENDO='" & gNENDO & "' AND 区分=2 AND CD='" & hoken分類2.Trim.Replace("'", "''") & "'"), "'", "''") & "'"     '"事業名コード２"
                             Else
                                 Text &= ",''"
                             End If
@@ -362,13 +362,13 @@ Partial Public Class FPDCLASSjH30
                             Text &= "," & Val(JISYFDW2(20, I)) / 100000 '"事業名費用額２"
                             Text &= "," & Val(JISYFDW2(21, I)) '"事業名件数２"
 
-                            Text &= ", '" & JISYFDW2(22, I) & "'"      '"事業名コード3"
-                            Text &= ",'" & If(hoken分類3.Trim <> "", hoken分類3.Substring(0, 2), "") & "'"
-                            Text &= ",'" & If(hoken分類3.Trim <> "", hoken分類3.Substring(2, 2), "") & "'"
-                            Text &= ",'" & If(hoken分類3.Trim <> "", hoken分類3.Substring(4, 2), "") & "'"
+                            Text &= ", '" & Replace(JISYFDW2(22, I), "'", "''") & "'"      '"事業名コード3"
+                            Text &= ",'" & If(hoken分類3.Trim <> "", Mid(hoken分類3, 1, 2).Replace("'", "''"), "") & "'"
+                            Text &= ",'" & If(hoken分類3.Trim <> "", Mid(hoken分類3, 3, 2).Replace("'", "''"), "") & "'"
+                            Text &= ",'" & If(hoken分類3.Trim <> "", Mid(hoken分類3, 5, 2).Replace("'", "''"), "") & "'"
                             If gyymm.Trim <> "" And hoken分類3.Trim <> "" Then
-                                Text &= ", '" & Refer("附表事業名", "中名称",
-                                    "NENDO='" & gNENDO & "' AND 区分=2 AND CD='" & hoken分類3.Trim & "'") & "'"     '"事業名コード3"
+                                Text &= ", '" & Replace(Refer("附表事業名", "中名称",
+                                    "NENDO='" & gNENDO & "' AND 区分=2 AND CD='" & hoken分類3.Trim.Replace("'", "''") & "'"), "'", "''") & "'"     '"事業名コード3"
                             Else
                                 Text &= ",''"
                             End If
@@ -376,13 +376,13 @@ Partial Public Class FPDCLASSjH30
                             Text &= "," & Val(JISYFDW2(24, I)) / 100000 '"事業名費用額3"
                             Text &= "," & Val(JISYFDW2(25, I)) '"事業名件数3"
 
-                            Text &= ", '" & JISYFDW2(26, I) & "'"        '"事業名コード4"
-                            Text &= ",'" & If(hoken分類4.Trim <> "", hoken分類4.Substring(0, 2), "") & "'"
-                            Text &= ",'" & If(hoken分類4.Trim <> "", hoken分類4.Substring(2, 2), "") & "'"
-                            Text &= ",'" & If(hoken分類4.Trim <> "", hoken分類4.Substring(4, 2), "") & "'"
+                            Text &= ", '" & Replace(JISYFDW2(26, I), "'", "''") & "'"        '"事業名コード4"
+                            Text &= ",'" & If(hoken分類4.Trim <> "", Mid(hoken分類4, 1, 2).Replace("'", "''"), "") & "'"
+                            Text &= ",'" & If(hoken分類4.Trim <> "", Mid(hoken分類4, 3, 2).Replace("'", "''"), "") & "'"
+                            Text &= ",'" & If(hoken分類4.Trim <> "", Mid(hoken分類4, 5, 2).Replace("'", "''"), "") & "'"
                             If gyymm.Trim <> "" And hoken分類4.Trim <> "" Then
-                                Text &= ", '" & Refer("附表事業名", "中名称",
-                                    "NENDO='" & gNENDO & "' AND 区分=2 AND CD='" & hoken分類4.Trim & "'") & "'"   '"事業名コード4"
+                                Text &= ", '" & Replace(Refer("附表事業名", "中名称",
+                                    "NENDO='" & gNENDO & "' AND 区分=2 AND CD='" & hoken分類4.Trim.Replace("'", "''") & "'"), "'", "''") & "'"   '"事業名コード4"
                             Else
                                 Text &= ",''"
                             End If
@@ -390,13 +390,13 @@ Partial Public Class FPDCLASSjH30
                             Text &= "," & Val(JISYFDW2(28, I)) / 100000         '"事業名費用額4"
                             Text &= "," & Val(JISYFDW2(29, I))                  '"事業名件数4"
 
-                            Text &= ", '" & JISYFDW2(30, I) & "'"   '"事業名コード5"
-                            Text &= ",'" & If(hoken分類5.Trim <> "", hoken分類5.Substring(0, 2), "") & "'"
-                            Text &= ",'" & If(hoken分類5.Trim <> "", hoken分類5.Substring(2, 2), "") & "'"
-                            Text &= ",'" & If(hoken分類5.Trim <> "", hoken分類5.Substring(4, 2), "") & "'"
+                            Text &= ", '" & Replace(JISYFDW2(30, I), "'", "''") & "'"   '"事業名コード5"
+                            Text &= ",'" & If(hoken分類5.Trim <> "", Mid(hoken分類5, 1, 2).Replace("'", "''"), "") & "'"
+                            Text &= ",'" & If(hoken分類5.Trim <> "", Mid(hoken分類5, 3, 2).Replace("'", "''"), "") & "'"
+                            Text &= ",'" & If(hoken分類5.Trim <> "", Mid(hoken分類5, 5, 2).Replace("'", "''"), "") & "'"
                             If gyymm.Trim <> "" And hoken分類5.Trim <> "" Then
-                                Text &= ", '" & Refer("附表事業名", "中名称",
-                                    "NENDO='" & gNENDO & "' AND 区分=2 AND CD='" & hoken分類5.Trim & "'") & "'"  '"事業名コード5"
+                                Text &= ", '" & Replace(Refer("附表事業名", "中名称",
+                                    "NENDO='" & gNENDO & "' AND 区分=2 AND CD='" & hoken分類5.Trim.Replace("'", "''") & "'"), "'", "''") & "'"  '"事業名コード5"
                             Else
                                 Text &= ",''"
                             End If
@@ -404,13 +404,13 @@ Partial Public Class FPDCLASSjH30
                             Text &= "," & Val(JISYFDW2(32, I)) / 100000             '"事業名費用額5"
                             Text &= "," & Val(JISYFDW2(33, I))                      '"事業名件数5"
 
-                            Text &= ", '" & JISYFDW2(34, I) & "'"   '"事業名コード6"
-                            Text &= ",'" & If(hoken分類6.Trim <> "", hoken分類6.Substring(0, 2), "") & "'"
-                            Text &= ",'" & If(hoken分類6.Trim <> "", hoken分類6.Substring(2, 2), "") & "'"
-                            Text &= ",'" & If(hoken分類6.Trim <> "", hoken分類6.Substring(4, 2), "") & "'"
+                            Text &= ", '" & Replace(JISYFDW2(34, I), "'", "''") & "'"   '"事業名コード6"
+                            Text &= ",'" & If(hoken分類6.Trim <> "", Mid(hoken分類6, 1, 2).Replace("'", "''"), "") & "'"
+                            Text &= ",'" & If(hoken分類6.Trim <> "", Mid(hoken分類6, 3, 2).Replace("'", "''"), "") & "'"
+                            Text &= ",'" & If(hoken分類6.Trim <> "", Mid(hoken分類6, 5, 2).Replace("'", "''"), "") & "'"
                             If gyymm.Trim <> "" And hoken分類6.Trim <> "" Then
-                                Text &= ", '" & Refer("附表事業名", "中名称",
-                                    "NENDO='" & gNENDO & "' AND 区分=2 AND CD='" & hoken分類6.Trim & "'") & "'"  '"事業名コード6"
+                                Text &= ", '" & Replace(Refer("附表事業名", "中名称",
+                                    "NENDO='" & gNENDO & "' AND 区分=2 AND CD='" & hoken分類6.Trim.Replace("'", "''") & "'"), "'", "''") & "'"  '"事業名コード6"
                             Else
                                 Text &= ",''"
                             End If
@@ -419,13 +419,13 @@ Partial Public Class FPDCLASSjH30
                             Text &= "," & Val(JISYFDW2(36, I)) / 100000     '"事業名費用額6"
                             Text &= "," & Val(JISYFDW2(37, I))              '"事業名件数6"
 
-                            Text &= ", '" & JISYFDW2(38, I) & "'"   '"事業名コード7"
-                            Text &= ",'" & If(hoken分類7.Trim <> "", hoken分類7.Substring(0, 2), "") & "'"
-                            Text &= ",'" & If(hoken分類7.Trim <> "", hoken分類7.Substring(2, 2), "") & "'"
-                            Text &= ",'" & If(hoken分類7.Trim <> "", hoken分類7.Substring(4, 2), "") & "'"
+                            Text &= ", '" & Replace(JISYFDW2(38, I), "'", "''") & "'"   '"事業名コード7"
+                            Text &= ",'" & If(hoken分類7.Trim <> "", Mid(hoken分類7, 1, 2).Replace("'", "''"), "") & "'"
+                            Text &= ",'" & If(hoken分類7.Trim <> "", Mid(hoken分類7, 3, 2).Replace("'", "''"), "") & "'"
+                            Text &= ",'" & If(hoken分類7.Trim <> "", Mid(hoken分類7, 5, 2).Replace("'", "''"), "") & "'"
                             If gyymm.Trim <> "" And hoken分類7.Trim <> "" Then
-                                Text &= ", '" & Refer("附表事業名", "中名称",
-                                    "NENDO='" & gNENDO & "' AND 区分=2 AND CD='" & hoken分類7.Trim & "'") & "'"  '"事業名コード7"
+                                Text &= ", '" & Replace(Refer("附表事業名", "中名称",
+                                    "NENDO='" & gNENDO & "' AND 区分=2 AND CD='" & hoken分類7.Trim.Replace("'", "''") & "'"), "'", "''") & "'"  '"事業名コード7"
                             Else
                                 Text &= ",''"
                             End If
@@ -434,13 +434,13 @@ Partial Public Class FPDCLASSjH30
                             Text &= "," & Val(JISYFDW2(40, I)) / 100000 '"事業名費用額7"
                             Text &= "," & Val(JISYFDW2(41, I)) '"事業名件数7"
 
-                            Text &= ", '" & JISYFDW2(42, I) & "'"   '"事業名コード8"
-                            Text &= ",'" & If(hoken分類8.Trim <> "", hoken分類8.Substring(0, 2), "") & "'"
-                            Text &= ",'" & If(hoken分類8.Trim <> "", hoken分類8.Substring(2, 2), "") & "'"
-                            Text &= ",'" & If(hoken分類8.Trim <> "", hoken分類8.Substring(4, 2), "") & "'"
+                            Text &= ", '" & Replace(JISYFDW2(42, I), "'", "''") & "'"   '"事業名コード8"
+                            Text &= ",'" & If(hoken分類8.Trim <> "", Mid(hoken分類8, 1, 2).Replace("'", "''"), "") & "'"
+                            Text &= ",'" & If(hoken分類8.Trim <> "", Mid(hoken分類8, 3, 2).Replace("'", "''"), "") & "'"
+                            Text &= ",'" & If(hoken分類8.Trim <> "", Mid(hoken分類8, 5, 2).Replace("'", "''"), "") & "'"
                             If gyymm.Trim <> "" And hoken分類8.Trim <> "" Then
-                                Text &= ", '" & Refer("附表事業名", "中名称",
-                                    "NENDO='" & gNENDO & "' AND 区分=2 AND CD='" & hoken分類8.Trim & "'") & "'"  '"事業名コード8"
+                                Text &= ", '" & Replace(Refer("附表事業名", "中名称",
+                                    "NENDO='" & gNENDO & "' AND 区分=2 AND CD='" & hoken分類8.Trim.Replace("'", "''") & "'"), "'", "''") & "'"  '"事業名コード8"
                             Else
                                 Text &= ",''"
                             End If

@@ -75,12 +75,12 @@ Partial Public Class FPDCLASSjH30
                         S = S & ",J1021 = " & Val(JISYFDW2(8, i1)) '受診者数（基本的な情報）
                         S = S & ",J1031 = " & Val(JISYFDW2(9, i1)) '受診率）
                         '行1・特定健診の実施に関する達成状況
-                        S = S & ",J100101 = '" & JISYFDW2(10, i1) & "'" 'Y
-                        S = S & ",J100201 = '" & If(L項目4.Trim <> "", L項目4.Substring(0, 2), "") & "'"
-                        S = S & ",J100301 = '" & If(L項目4.Trim <> "", L項目4.Substring(2, 2), "") & "'"
-                        S = S & ",J100401 = '" & If(L項目4.Trim <> "", L項目4.Substring(4, 2), "") & "'"
+                        S = S & ",J100101 = '" & Replace(JISYFDW2(10, i1), "'", "''") & "'" 'Y
+                        S = S & ",J100201 = '" & If(L項目4.Trim <> "", Mid(L項目4, 1, 2).Replace("'", "''"), "") & "'"
+                        S = S & ",J100301 = '" & If(L項目4.Trim <> "", Mid(L項目4, 3, 2).Replace("'", "''"), "") & "'"
+                        S = S & ",J100401 = '" & If(L項目4.Trim <> "", Mid(L項目4, 5, 2).Replace("'", "''"), "") & "'"
                         If wNENDO.Trim <> "" And L項目4.Trim <> "" Then
-                            S = S & ",J104001 = '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目4.Trim & "'") & "'"
+                            S = S & ",J104001 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目4.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             S = S & ",J104001 = ''"
                         End If
@@ -88,12 +88,12 @@ Partial Public Class FPDCLASSjH30
                         S = S & ",J104401 = " & Val(JISYFDW2(12, i1)) / 100000 ' 対象者数
                         S = S & ",J104501 = " & Val(JISYFDW2(13, i1)) ' 対象率
                         '行2・
-                        S = S & ",J100102 = '" & JISYFDW2(14, i1) & "'" 'Y
-                        S = S & ",J100202 = '" & If(L項目5.Trim <> "", L項目5.Substring(0, 2), "") & "'"
-                        S = S & ",J100302 = '" & If(L項目5.Trim <> "", L項目5.Substring(2, 2), "") & "'"
-                        S = S & ",J100402 = '" & If(L項目5.Trim <> "", L項目5.Substring(4, 2), "") & "'"
+                        S = S & ",J100102 = '" & Replace(JISYFDW2(14, i1), "'", "''") & "'" 'Y
+                        S = S & ",J100202 = '" & If(L項目5.Trim <> "", Mid(L項目5, 1, 2).Replace("'", "''"), "") & "'"
+                        S = S & ",J100302 = '" & If(L項目5.Trim <> "", Mid(L項目5, 3, 2).Replace("'", "''"), "") & "'"
+                        S = S & ",J100402 = '" & If(L項目5.Trim <> "", Mid(L項目5, 5, 2).Replace("'", "''"), "") & "'"
                         If wNENDO.Trim <> "" And L項目5.Trim <> "" Then
-                            S = S & ",J104002 = '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目5.Trim & "'") & "'"
+                            S = S & ",J104002 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目5.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             S = S & ",J104002 = ''"
                         End If
@@ -101,12 +101,12 @@ Partial Public Class FPDCLASSjH30
                         S = S & ",J104402 = " & Val(JISYFDW2(16, i1)) / 100000 ' 対象者数
                         S = S & ",J104502 = " & Val(JISYFDW2(17, i1)) ' 対象率
                         '行3・
-                        S = S & ",J100103 = '" & JISYFDW2(18, i1) & "'" 'Y
-                        S = S & ",J100203 = '" & If(L項目6.Trim <> "", L項目6.Substring(0, 2), "") & "'"
-                        S = S & ",J100303 = '" & If(L項目6.Trim <> "", L項目6.Substring(2, 2), "") & "'"
-                        S = S & ",J100403 = '" & If(L項目6.Trim <> "", L項目6.Substring(4, 2), "") & "'"
+                        S = S & ",J100103 = '" & Replace(JISYFDW2(18, i1), "'", "''") & "'" 'Y
+                        S = S & ",J100203 = '" & If(L項目6.Trim <> "", Mid(L項目6, 1, 2).Replace("'", "''"), "") & "'"
+                        S = S & ",J100303 = '" & If(L項目6.Trim <> "", Mid(L項目6, 3, 2).Replace("'", "''"), "") & "'"
+                        S = S & ",J100403 = '" & If(L項目6.Trim <> "", Mid(L項目6, 5, 2).Replace("'", "''"), "") & "'"
                         If wNENDO.Trim <> "" And L項目6.Trim <> "" Then
-                            S = S & ",J104003 = '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目6.Trim & "'") & "'"
+                            S = S & ",J104003 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目6.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             S = S & ",J104003 = ''"
                         End If
@@ -114,12 +114,12 @@ Partial Public Class FPDCLASSjH30
                         S = S & ",J104403 = " & Val(JISYFDW2(20, i1)) / 100000 ' 対象者数
                         S = S & ",J104503 = " & Val(JISYFDW2(21, i1)) ' 対象率
                         '行4・
-                        S = S & ",J100104 = '" & JISYFDW2(22, i1) & "'" 'Y
-                        S = S & ",J100204 = '" & If(L項目7.Trim <> "", L項目7.Substring(0, 2), "") & "'"
-                        S = S & ",J100304 = '" & If(L項目7.Trim <> "", L項目7.Substring(2, 2), "") & "'"
-                        S = S & ",J100404 = '" & If(L項目7.Trim <> "", L項目7.Substring(4, 2), "") & "'"
+                        S = S & ",J100104 = '" & Replace(JISYFDW2(22, i1), "'", "''") & "'" 'Y
+                        S = S & ",J100204 = '" & If(L項目7.Trim <> "", Mid(L項目7, 1, 2).Replace("'", "''"), "") & "'"
+                        S = S & ",J100304 = '" & If(L項目7.Trim <> "", Mid(L項目7, 3, 2).Replace("'", "''"), "") & "'"
+                        S = S & ",J100404 = '" & If(L項目7.Trim <> "", Mid(L項目7, 5, 2).Replace("'", "''"), "") & "'"
                         If wNENDO.Trim <> "" And L項目7.Trim <> "" Then
-                            S = S & ",J104004 = '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目7.Trim & "'") & "'"
+                            S = S & ",J104004 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目7.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             S = S & ",J104004 = ''"
                         End If
@@ -127,12 +127,12 @@ Partial Public Class FPDCLASSjH30
                         S = S & ",J104404 = " & Val(JISYFDW2(24, i1)) / 100000 ' 対象者数
                         S = S & ",J104504 = " & Val(JISYFDW2(25, i1)) ' 対象率
                         '行5・
-                        S = S & ",J100105 = '" & JISYFDW2(26, i1) & "'" 'Y
-                        S = S & ",J100205 = '" & If(L項目8.Trim <> "", L項目8.Substring(0, 2), "") & "'"
-                        S = S & ",J100305 = '" & If(L項目8.Trim <> "", L項目8.Substring(2, 2), "") & "'"
-                        S = S & ",J100405 = '" & If(L項目8.Trim <> "", L項目8.Substring(4, 2), "") & "'"
+                        S = S & ",J100105 = '" & Replace(JISYFDW2(26, i1), "'", "''") & "'" 'Y
+                        S = S & ",J100205 = '" & If(L項目8.Trim <> "", Mid(L項目8, 1, 2).Replace("'", "''"), "") & "'"
+                        S = S & ",J100305 = '" & If(L項目8.Trim <> "", Mid(L項目8, 3, 2).Replace("'", "''"), "") & "'"
+                        S = S & ",J100405 = '" & If(L項目8.Trim <> "", Mid(L項目8, 5, 2).Replace("'", "''"), "") & "'"
                         If wNENDO.Trim <> "" And L項目8.Trim <> "" Then
-                            S = S & ",J104005 = '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目8.Trim & "'") & "'"
+                            S = S & ",J104005 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目8.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             S = S & ",J104005 = ''"
                         End If
@@ -140,12 +140,12 @@ Partial Public Class FPDCLASSjH30
                         S = S & ",J104405 = " & Val(JISYFDW2(28, i1)) / 100000 ' 対象者数
                         S = S & ",J104505 = " & Val(JISYFDW2(29, i1)) ' 対象率
                         '行6・
-                        S = S & ",J100106 = '" & JISYFDW2(30, i1) & "'" 'Y
-                        S = S & ",J100206 = '" & If(L項目9.Trim <> "", L項目9.Substring(0, 2), "") & "'"
-                        S = S & ",J100306 = '" & If(L項目9.Trim <> "", L項目9.Substring(2, 2), "") & "'"
-                        S = S & ",J100406 = '" & If(L項目9.Trim <> "", L項目9.Substring(4, 2), "") & "'"
+                        S = S & ",J100106 = '" & Replace(JISYFDW2(30, i1), "'", "''") & "'" 'Y
+                        S = S & ",J100206 = '" & If(L項目9.Trim <> "", Mid(L項目9, 1, 2).Replace("'", "''"), "") & "'"
+                        S = S & ",J100306 = '" & If(L項目9.Trim <> "", Mid(L項目9, 3, 2).Replace("'", "''"), "") & "'"
+                        S = S & ",J100406 = '" & If(L項目9.Trim <> "", Mid(L項目9, 5, 2).Replace("'", "''"), "") & "'"
                         If wNENDO.Trim <> "" And L項目9.Trim <> "" Then
-                            S = S & ",J104006 = '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目9.Trim & "'") & "'"
+                            S = S & ",J104006 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目9.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             S = S & ",J104006 = ''"
                         End If
@@ -153,12 +153,12 @@ Partial Public Class FPDCLASSjH30
                         S = S & ",J104406 = " & Val(JISYFDW2(32, i1)) / 100000 ' 対象者数
                         S = S & ",J104506 = " & Val(JISYFDW2(33, i1)) ' 対象率
                         '行7・
-                        S = S & ",J100107 = '" & JISYFDW2(34, i1) & "'" 'Y
-                        S = S & ",J100207 = '" & If(L項目10.Trim <> "", L項目10.Substring(0, 2), "") & "'"
-                        S = S & ",J100307 = '" & If(L項目10.Trim <> "", L項目10.Substring(2, 2), "") & "'"
-                        S = S & ",J100407 = '" & If(L項目10.Trim <> "", L項目10.Substring(4, 2), "") & "'"
+                        S = S & ",J100107 = '" & Replace(JISYFDW2(34, i1), "'", "''") & "'" 'Y
+                        S = S & ",J100207 = '" & If(L項目10.Trim <> "", Mid(L項目10, 1, 2).Replace("'", "''"), "") & "'"
+                        S = S & ",J100307 = '" & If(L項目10.Trim <> "", Mid(L項目10, 3, 2).Replace("'", "''"), "") & "'"
+                        S = S & ",J100407 = '" & If(L項目10.Trim <> "", Mid(L項目10, 5, 2).Replace("'", "''"), "") & "'"
                         If wNENDO.Trim <> "" And L項目10.Trim <> "" Then
-                            S = S & ",J104007 = '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目10.Trim & "'") & "'"
+                            S = S & ",J104007 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目10.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             S = S & ",J104007 = ''"
                         End If
@@ -166,12 +166,12 @@ Partial Public Class FPDCLASSjH30
                         S = S & ",J104407 = " & Val(JISYFDW2(36, i1)) / 100000 ' 対象者数
                         S = S & ",J104507 = " & Val(JISYFDW2(37, i1)) ' 対象率
                         '行8 ･
-                        S = S & ",J100108 = '" & JISYFDW2(38, i1) & "'" 'Y
-                        S = S & ",J100208 = '" & If(L項目11.Trim <> "", L項目11.Substring(0, 2), "") & "'"
-                        S = S & ",J100308 = '" & If(L項目11.Trim <> "", L項目11.Substring(2, 2), "") & "'"
-                        S = S & ",J100408 = '" & If(L項目11.Trim <> "", L項目11.Substring(4, 2), "") & "'"
+                        S = S & ",J100108 = '" & Replace(JISYFDW2(38, i1), "'", "''") & "'" 'Y
+                        S = S & ",J100208 = '" & If(L項目11.Trim <> "", Mid(L項目11, 1, 2).Replace("'", "''"), "") & "'"
+                        S = S & ",J100308 = '" & If(L項目11.Trim <> "", Mid(L項目11, 3, 2).Replace("'", "''"), "") & "'"
+                        S = S & ",J100408 = '" & If(L項目11.Trim <> "", Mid(L項目11, 5, 2).Replace("'", "''"), "") & "'"
                         If wNENDO.Trim <> "" And L項目11.Trim <> "" Then
-                            S = S & ",J104008 = '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目11.Trim & "'") & "'"
+                            S = S & ",J104008 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目11.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             S = S & ",J104008 = ''"
                         End If
@@ -179,12 +179,12 @@ Partial Public Class FPDCLASSjH30
                         S = S & ",J104408 = " & Val(JISYFDW2(40, i1)) / 100000 ' 対象者数
                         S = S & ",J104508 = " & Val(JISYFDW2(41, i1)) ' 対象率
                         '行9 その他 記入項目
-                        S = S & ",J100109 = '" & JISYFDW2(42, i1) & "'" 'Y
-                        S = S & ",J100209 = '" & If(L項目12.Trim <> "", L項目12.Substring(0, 2), "") & "'"
-                        S = S & ",J100309 = '" & If(L項目12.Trim <> "", L項目12.Substring(2, 2), "") & "'"
-                        S = S & ",J100409 = '" & If(L項目12.Trim <> "", L項目12.Substring(4, 2), "") & "'"
+                        S = S & ",J100109 = '" & Replace(JISYFDW2(42, i1), "'", "''") & "'" 'Y
+                        S = S & ",J100209 = '" & If(L項目12.Trim <> "", Mid(L項目12, 1, 2).Replace("'", "''"), "") & "'"
+                        S = S & ",J100309 = '" & If(L項目12.Trim <> "", Mid(L項目12, 3, 2).Replace("'", "''"), "") & "'"
+                        S = S & ",J100409 = '" & If(L項目12.Trim <> "", Mid(L項目12, 5, 2).Replace("'", "''"), "") & "'"
                         If wNENDO.Trim <> "" And L項目12.Trim <> "" Then
-                            S = S & ",J104009 = '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目12.Trim & "'") & "'"
+                            S = S & ",J104009 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目12.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             S = S & ",J104009 = ''"
                         End If
@@ -192,12 +192,12 @@ Partial Public Class FPDCLASSjH30
                         S = S & ",J104409 = " & Val(JISYFDW2(44, i1)) / 100000 ' 対象者数
                         S = S & ",J104509 = " & Val(JISYFDW2(45, i1)) ' 対象率
                         '行10 その他 記入項目
-                        S = S & ",J100110 = '" & JISYFDW2(46, i1) & "'" 'Y
-                        S = S & ",J100210 = '" & If(L項目13.Trim <> "", L項目13.Substring(0, 2), "") & "'"
-                        S = S & ",J100310 = '" & If(L項目13.Trim <> "", L項目13.Substring(2, 2), "") & "'"
-                        S = S & ",J100410 = '" & If(L項目13.Trim <> "", L項目13.Substring(4, 2), "") & "'"
+                        S = S & ",J100110 = '" & Replace(JISYFDW2(46, i1), "'", "''") & "'" 'Y
+                        S = S & ",J100210 = '" & If(L項目13.Trim <> "", Mid(L項目13, 1, 2).Replace("'", "''"), "") & "'"
+                        S = S & ",J100310 = '" & If(L項目13.Trim <> "", Mid(L項目13, 3, 2).Replace("'", "''"), "") & "'"
+                        S = S & ",J100410 = '" & If(L項目13.Trim <> "", Mid(L項目13, 5, 2).Replace("'", "''"), "") & "'"
                         If wNENDO.Trim <> "" And L項目13.Trim <> "" Then
-                            S = S & ",J104010 = '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目13.Trim & "'") & "'"
+                            S = S & ",J104010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目13.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             S = S & ",J104010 = ''"
                         End If
@@ -205,12 +205,12 @@ Partial Public Class FPDCLASSjH30
                         S = S & ",J104410 = " & Val(JISYFDW2(48, i1)) / 100000 ' 対象者数
                         S = S & ",J104510 = " & Val(JISYFDW2(49, i1)) ' 対象率
                         '行11 その他 記入項目
-                        S = S & ",J100111 = '" & JISYFDW2(50, i1) & "'" 'Y
-                        S = S & ",J100211 = '" & If(L項目14.Trim <> "", L項目14.Substring(0, 2), "") & "'"
-                        S = S & ",J100311 = '" & If(L項目14.Trim <> "", L項目14.Substring(2, 2), "") & "'"
-                        S = S & ",J100411 = '" & If(L項目14.Trim <> "", L項目14.Substring(4, 2), "") & "'"
+                        S = S & ",J100111 = '" & Replace(JISYFDW2(50, i1), "'", "''") & "'" 'Y
+                        S = S & ",J100211 = '" & If(L項目14.Trim <> "", Mid(L項目14, 1, 2).Replace("'", "''"), "") & "'"
+                        S = S & ",J100311 = '" & If(L項目14.Trim <> "", Mid(L項目14, 3, 2).Replace("'", "''"), "") & "'"
+                        S = S & ",J100411 = '" & If(L項目14.Trim <> "", Mid(L項目14, 5, 2).Replace("'", "''"), "") & "'"
                         If wNENDO.Trim <> "" And L項目14.Trim <> "" Then
-                            S = S & ",J104011 = '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目14.Trim & "'") & "'"
+                            S = S & ",J104011 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目14.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             S = S & ",J104011 = ''"
                         End If
@@ -218,12 +218,12 @@ Partial Public Class FPDCLASSjH30
                         S = S & ",J104411 = " & Val(JISYFDW2(52, i1)) / 100000 ' 対象者数
                         S = S & ",J104511 = " & Val(JISYFDW2(53, i1)) ' 対象率
                         '行12 その他 記入項目
-                        S = S & ",J100112 = '" & JISYFDW2(54, i1) & "'" 'Y
-                        S = S & ",J100212 = '" & If(L項目15.Trim <> "", L項目15.Substring(0, 2), "") & "'"
-                        S = S & ",J100312 = '" & If(L項目15.Trim <> "", L項目15.Substring(2, 2), "") & "'"
-                        S = S & ",J100412 = '" & If(L項目15.Trim <> "", L項目15.Substring(4, 2), "") & "'"
+                        S = S & ",J100112 = '" & Replace(JISYFDW2(54, i1), "'", "''") & "'" 'Y
+                        S = S & ",J100212 = '" & If(L項目15.Trim <> "", Mid(L項目15, 1, 2).Replace("'", "''"), "") & "'"
+                        S = S & ",J100312 = '" & If(L項目15.Trim <> "", Mid(L項目15, 3, 2).Replace("'", "''"), "") & "'"
+                        S = S & ",J100412 = '" & If(L項目15.Trim <> "", Mid(L項目15, 5, 2).Replace("'", "''"), "") & "'"
                         If wNENDO.Trim <> "" And L項目15.Trim <> "" Then
-                            S = S & ",J104012 = '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目15.Trim & "'") & "'"
+                            S = S & ",J104012 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目15.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             S = S & ",J104012 = ''"
                         End If
@@ -231,12 +231,12 @@ Partial Public Class FPDCLASSjH30
                         S = S & ",J104412 = " & Val(JISYFDW2(56, i1)) / 100000 ' 対象者数
                         S = S & ",J104512 = " & Val(JISYFDW2(57, i1)) ' 対象率
                         '行13 その他 記入項目
-                        S = S & ",J100113 = '" & JISYFDW2(58, i1) & "'" 'Y
-                        S = S & ",J100213 = '" & If(L項目16.Trim <> "", L項目16.Substring(0, 2), "") & "'"
-                        S = S & ",J100313 = '" & If(L項目16.Trim <> "", L項目16.Substring(2, 2), "") & "'"
-                        S = S & ",J100413 = '" & If(L項目16.Trim <> "", L項目16.Substring(4, 2), "") & "'"
+                        S = S & ",J100113 = '" & Replace(JISYFDW2(58, i1), "'", "''") & "'" 'Y
+                        S = S & ",J100213 = '" & If(L項目16.Trim <> "", Mid(L項目16, 1, 2).Replace("'", "''"), "") & "'"
+                        S = S & ",J100313 = '" & If(L項目16.Trim <> "", Mid(L項目16, 3, 2).Replace("'", "''"), "") & "'"
+                        S = S & ",J100413 = '" & If(L項目16.Trim <> "", Mid(L項目16, 5, 2).Replace("'", "''"), "") & "'"
                         If wNENDO.Trim <> "" And L項目16.Trim <> "" Then
-                            S = S & ",J104013 = '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目16.Trim & "'") & "'"
+                            S = S & ",J104013 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目16.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             S = S & ",J104013 = ''"
                         End If
@@ -244,12 +244,12 @@ Partial Public Class FPDCLASSjH30
                         S = S & ",J104413 = " & Val(JISYFDW2(60, i1)) / 100000 ' 対象者数
                         S = S & ",J104513 = " & Val(JISYFDW2(61, i1)) ' 対象率
                         '行14 その他 記入項目
-                        S = S & ",J100114 = '" & JISYFDW2(62, i1) & "'" 'Y
-                        S = S & ",J100214 = '" & If(L項目17.Trim <> "", L項目17.Substring(0, 2), "") & "'"
-                        S = S & ",J100314 = '" & If(L項目17.Trim <> "", L項目17.Substring(2, 2), "") & "'"
-                        S = S & ",J100414 = '" & If(L項目17.Trim <> "", L項目17.Substring(4, 2), "") & "'"
+                        S = S & ",J100114 = '" & Replace(JISYFDW2(62, i1), "'", "''") & "'" 'Y
+                        S = S & ",J100214 = '" & If(L項目17.Trim <> "", Mid(L項目17, 1, 2).Replace("'", "''"), "") & "'"
+                        S = S & ",J100314 = '" & If(L項目17.Trim <> "", Mid(L項目17, 3, 2).Replace("'", "''"), "") & "'"
+                        S = S & ",J100414 = '" & If(L項目17.Trim <> "", Mid(L項目17, 5, 2).Replace("'", "''"), "") & "'"
                         If wNENDO.Trim <> "" And L項目17.Trim <> "" Then
-                            S = S & ",J104014 = '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目17.Trim & "'") & "'"
+                            S = S & ",J104014 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目17.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             S = S & ",J104014 = ''"
                         End If
@@ -257,12 +257,12 @@ Partial Public Class FPDCLASSjH30
                         S = S & ",J104414 = " & Val(JISYFDW2(64, i1)) / 100000 ' 対象者数
                         S = S & ",J104514 = " & Val(JISYFDW2(65, i1)) ' 対象率
                         '行15 その他 記入項目
-                        S = S & ",J100115 = '" & JISYFDW2(66, i1) & "'" 'Y
-                        S = S & ",J100215 = '" & If(L項目18.Trim <> "", L項目18.Substring(0, 2), "") & "'"
-                        S = S & ",J100315 = '" & If(L項目18.Trim <> "", L項目18.Substring(2, 2), "") & "'"
-                        S = S & ",J100415 = '" & If(L項目18.Trim <> "", L項目18.Substring(4, 2), "") & "'"
+                        S = S & ",J100115 = '" & Replace(JISYFDW2(66, i1), "'", "''") & "'" 'Y
+                        S = S & ",J100215 = '" & If(L項目18.Trim <> "", Mid(L項目18, 1, 2).Replace("'", "''"), "") & "'"
+                        S = S & ",J100315 = '" & If(L項目18.Trim <> "", Mid(L項目18, 3, 2).Replace("'", "''"), "") & "'"
+                        S = S & ",J100415 = '" & If(L項目18.Trim <> "", Mid(L項目18, 5, 2).Replace("'", "''"), "") & "'"
                         If wNENDO.Trim <> "" And L項目18.Trim <> "" Then
-                            S = S & ",J104015 = '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目18.Trim & "'") & "'"
+                            S = S & ",J104015 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目18.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             S = S & ",J104015 = ''"
                         End If
@@ -277,108 +277,108 @@ Partial Public Class FPDCLASSjH30
                         '支援上の参考となる情報項目
                         S = S & ",J2021 = " & Val(L別項目(0))
                         S = S & ",J2031 = " & Val(L別項目(1))
-                        S = S & ",J200101 = '" & L別項目(2) & "'"
-                        S = S & ",J200201 = '" & If(J項目2.Trim <> "", J項目2.Substring(0, 2), "") & "'"
-                        S = S & ",J200301 = '" & If(J項目2.Trim <> "", J項目2.Substring(2, 2), "") & "'"
-                        S = S & ",J200401 = '" & If(J項目2.Trim <> "", J項目2.Substring(4, 2), "") & "'"
+                        S = S & ",J200101 = '" & Replace(L別項目(2), "'", "''") & "'"
+                        S = S & ",J200201 = '" & If(J項目2.Trim <> "", Mid(J項目2, 1, 2).Replace("'", "''"), "") & "'"
+                        S = S & ",J200301 = '" & If(J項目2.Trim <> "", Mid(J項目2, 3, 2).Replace("'", "''"), "") & "'"
+                        S = S & ",J200401 = '" & If(J項目2.Trim <> "", Mid(J項目2, 5, 2).Replace("'", "''"), "") & "'"
                         If wNENDO.Trim <> "" And J項目2.Trim <> "" Then
-                            S = S & ",J204001 = '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & J項目2.Trim & "'") & "'"
+                            S = S & ",J204001 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & J項目2.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             S = S & ",J204001 = ''"
                         End If
                         S = S & ",J204101 = " & Val(L別項目(3)) ' 申込者(数)
                         S = S & ",J204401 = " & Val(L別項目(4)) / 100000 ' 対象者数
                         S = S & ",J204501 = " & Val(L別項目(5)) ' 対象率
-                        S = S & ",J200102 = '" & L別項目(6) & "'"
-                        S = S & ",J200202 = '" & If(J項目6.Trim <> "", J項目6.Substring(0, 2), "") & "'"
-                        S = S & ",J200302 = '" & If(J項目6.Trim <> "", J項目6.Substring(2, 2), "") & "'"
-                        S = S & ",J200402 = '" & If(J項目6.Trim <> "", J項目6.Substring(4, 2), "") & "'"
+                        S = S & ",J200102 = '" & Replace(L別項目(6), "'", "''") & "'"
+                        S = S & ",J200202 = '" & If(J項目6.Trim <> "", Mid(J項目6, 1, 2).Replace("'", "''"), "") & "'"
+                        S = S & ",J200302 = '" & If(J項目6.Trim <> "", Mid(J項目6, 3, 2).Replace("'", "''"), "") & "'"
+                        S = S & ",J200402 = '" & If(J項目6.Trim <> "", Mid(J項目6, 5, 2).Replace("'", "''"), "") & "'"
                         If wNENDO.Trim <> "" And J項目6.Trim <> "" Then
-                            S = S & ",J204002 = '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & J項目6.Trim & "'") & "'"
+                            S = S & ",J204002 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & J項目6.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             S = S & ",J204002 = ''"
                         End If
                         S = S & ",J204102 = " & Val(L別項目(7)) ' 申込者(数)
                         S = S & ",J204402 = " & Val(L別項目(8)) / 100000 ' 対象者数
                         S = S & ",J204502 = " & Val(L別項目(9)) ' 対象率
-                        S = S & ",J200103 = '" & L別項目(10) & "'"
-                        S = S & ",J200203 = '" & If(J項目10.Trim <> "", J項目10.Substring(0, 2), "") & "'"
-                        S = S & ",J200303 = '" & If(J項目10.Trim <> "", J項目10.Substring(2, 2), "") & "'"
-                        S = S & ",J200403 = '" & If(J項目10.Trim <> "", J項目10.Substring(4, 2), "") & "'"
+                        S = S & ",J200103 = '" & Replace(L別項目(10), "'", "''") & "'"
+                        S = S & ",J200203 = '" & If(J項目10.Trim <> "", Mid(J項目10, 1, 2).Replace("'", "''"), "") & "'"
+                        S = S & ",J200303 = '" & If(J項目10.Trim <> "", Mid(J項目10, 3, 2).Replace("'", "''"), "") & "'"
+                        S = S & ",J200403 = '" & If(J項目10.Trim <> "", Mid(J項目10, 5, 2).Replace("'", "''"), "") & "'"
                         If wNENDO.Trim <> "" And J項目10.Trim <> "" Then
-                            S = S & ",J204003 = '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & J項目10.Trim & "'") & "'"
+                            S = S & ",J204003 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & J項目10.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             S = S & ",J204003 = ''"
                         End If
                         S = S & ",J204103 = " & Val(L別項目(11)) ' 申込者(数)
                         S = S & ",J204403 = " & Val(L別項目(12)) / 100000 ' 対象者数
                         S = S & ",J204503 = " & Val(L別項目(13)) ' 対象率
-                        S = S & ",J200104 = '" & L別項目(14) & "'"
-                        S = S & ",J200204 = '" & If(J項目14.Trim <> "", J項目14.Substring(0, 2), "") & "'"
-                        S = S & ",J200304 = '" & If(J項目14.Trim <> "", J項目14.Substring(2, 2), "") & "'"
-                        S = S & ",J200404 = '" & If(J項目14.Trim <> "", J項目14.Substring(4, 2), "") & "'"
+                        S = S & ",J200104 = '" & Replace(L別項目(14), "'", "''") & "'"
+                        S = S & ",J200204 = '" & If(J項目14.Trim <> "", Mid(J項目14, 1, 2).Replace("'", "''"), "") & "'"
+                        S = S & ",J200304 = '" & If(J項目14.Trim <> "", Mid(J項目14, 3, 2).Replace("'", "''"), "") & "'"
+                        S = S & ",J200404 = '" & If(J項目14.Trim <> "", Mid(J項目14, 5, 2).Replace("'", "''"), "") & "'"
                         If wNENDO.Trim <> "" And J項目14.Trim <> "" Then
-                            S = S & ",J204004 = '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & J項目14.Trim & "'") & "'"
+                            S = S & ",J204004 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & J項目14.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             S = S & ",J204004 = ''"
                         End If
                         S = S & ",J204104 = " & Val(L別項目(15)) ' 申込者(数)
                         S = S & ",J204404 = " & Val(L別項目(16)) / 100000 ' 対象者数
                         S = S & ",J204504 = " & Val(L別項目(17)) ' 対象率
-                        S = S & ",J200105 = '" & L別項目(18) & "'"
-                        S = S & ",J200205 = '" & If(J項目18.Trim <> "", J項目18.Substring(0, 2), "") & "'"
-                        S = S & ",J200305 = '" & If(J項目18.Trim <> "", J項目18.Substring(2, 2), "") & "'"
-                        S = S & ",J200405 = '" & If(J項目18.Trim <> "", J項目18.Substring(4, 2), "") & "'"
+                        S = S & ",J200105 = '" & Replace(L別項目(18), "'", "''") & "'"
+                        S = S & ",J200205 = '" & If(J項目18.Trim <> "", Mid(J項目18, 1, 2).Replace("'", "''"), "") & "'"
+                        S = S & ",J200305 = '" & If(J項目18.Trim <> "", Mid(J項目18, 3, 2).Replace("'", "''"), "") & "'"
+                        S = S & ",J200405 = '" & If(J項目18.Trim <> "", Mid(J項目18, 5, 2).Replace("'", "''"), "") & "'"
                         If wNENDO.Trim <> "" And J項目18.Trim <> "" Then
-                            S = S & ",J204005 = '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & J項目18.Trim & "'") & "'"
+                            S = S & ",J204005 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & J項目18.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             S = S & ",J204005 = ''"
                         End If
                         S = S & ",J204105 = " & Val(L別項目(19)) ' 申込者(数)
                         S = S & ",J204405 = " & Val(L別項目(20)) / 100000 ' 対象者数
                         S = S & ",J204505 = " & Val(L別項目(21)) ' 対象率
-                        S = S & ",J200106 = '" & L別項目(22) & "'"
-                        S = S & ",J200206 = '" & If(J項目22.Trim <> "", J項目22.Substring(0, 2), "") & "'"
-                        S = S & ",J200306 = '" & If(J項目22.Trim <> "", J項目22.Substring(2, 2), "") & "'"
-                        S = S & ",J200406 = '" & If(J項目22.Trim <> "", J項目22.Substring(4, 2), "") & "'"
+                        S = S & ",J200106 = '" & Replace(L別項目(22), "'", "''") & "'"
+                        S = S & ",J200206 = '" & If(J項目22.Trim <> "", Mid(J項目22, 1, 2).Replace("'", "''"), "") & "'"
+                        S = S & ",J200306 = '" & If(J項目22.Trim <> "", Mid(J項目22, 3, 2).Replace("'", "''"), "") & "'"
+                        S = S & ",J200406 = '" & If(J項目22.Trim <> "", Mid(J項目22, 5, 2).Replace("'", "''"), "") & "'"
                         If wNENDO.Trim <> "" And J項目22.Trim <> "" Then
-                            S = S & ",J204006 = '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & J項目22.Trim & "'") & "'"
+                            S = S & ",J204006 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & J項目22.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             S = S & ",J204006 = ''"
                         End If
                         S = S & ",J204106 = " & Val(L別項目(23)) ' 申込者(数)
                         S = S & ",J204406 = " & Val(L別項目(24)) / 100000 ' 対象者数
                         S = S & ",J204506 = " & Val(L別項目(25)) ' 対象率
-                        S = S & ",J200107 = '" & L別項目(26) & "'"
-                        S = S & ",J200207 = '" & If(J項目26.Trim <> "", J項目26.Substring(0, 2), "") & "'"
-                        S = S & ",J200307 = '" & If(J項目26.Trim <> "", J項目26.Substring(2, 2), "") & "'"
-                        S = S & ",J200407 = '" & If(J項目26.Trim <> "", J項目26.Substring(4, 2), "") & "'"
+                        S = S & ",J200107 = '" & Replace(L別項目(26), "'", "''") & "'"
+                        S = S & ",J200207 = '" & If(J項目26.Trim <> "", Mid(J項目26, 1, 2).Replace("'", "''"), "") & "'"
+                        S = S & ",J200307 = '" & If(J項目26.Trim <> "", Mid(J項目26, 3, 2).Replace("'", "''"), "") & "'"
+                        S = S & ",J200407 = '" & If(J項目26.Trim <> "", Mid(J項目26, 5, 2).Replace("'", "''"), "") & "'"
                         If wNENDO.Trim <> "" And J項目26.Trim <> "" Then
-                            S = S & ",J204007 = '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & J項目26.Trim & "'") & "'"
+                            S = S & ",J204007 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & J項目26.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             S = S & ",J204007 = ''"
                         End If
                         S = S & ",J204107 = " & Val(L別項目(27)) ' 申込者(数)
                         S = S & ",J204407 = " & Val(L別項目(28)) / 100000 ' 対象者数
                         S = S & ",J204507 = " & Val(L別項目(29)) ' 対象率
-                        S = S & ",J200108 = '" & L別項目(30) & "'"
-                        S = S & ",J200208 = '" & If(J項目30.Trim <> "", J項目30.Substring(0, 2), "") & "'"
-                        S = S & ",J200308 = '" & If(J項目30.Trim <> "", J項目30.Substring(2, 2), "") & "'"
-                        S = S & ",J200408 = '" & If(J項目30.Trim <> "", J項目30.Substring(4, 2), "") & "'"
+                        S = S & ",J200108 = '" & Replace(L別項目(30), "'", "''") & "'"
+                        S = S & ",J200208 = '" & If(J項目30.Trim <> "", Mid(J項目30, 1, 2).Replace("'", "''"), "") & "'"
+                        S = S & ",J200308 = '" & If(J項目30.Trim <> "", Mid(J項目30, 3, 2).Replace("'", "''"), "") & "'"
+                        S = S & ",J200408 = '" & If(J項目30.Trim <> "", Mid(J項目30, 5, 2).Replace("'", "''"), "") & "'"
                         If wNENDO.Trim <> "" And J項目30.Trim <> "" Then
-                            S = S & ",J204008 = '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & J項目30.Trim & "'") & "'"
+                            S = S & ",J204008 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & J項目30.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             S = S & ",J204008 = ''"
                         End If
                         S = S & ",J204108 = " & Val(L別項目(31)) ' 申込者(数)
                         S = S & ",J204408 = " & Val(L別項目(32)) / 100000 ' 対象者数
                         S = S & ",J204508 = " & Val(L別項目(33)) ' 対象率
-                        S = S & ",J200109 = '" & L別項目(34) & "'"
-                        S = S & ",J200209 = '" & If(J項目34.Trim <> "", J項目34.Substring(0, 2), "") & "'"
-                        S = S & ",J200309 = '" & If(J項目34.Trim <> "", J項目34.Substring(2, 2), "") & "'"
-                        S = S & ",J200409 = '" & If(J項目34.Trim <> "", J項目34.Substring(4, 2), "") & "'"
+                        S = S & ",J200109 = '" & Replace(L別項目(34), "'", "''") & "'"
+                        S = S & ",J200209 = '" & If(J項目34.Trim <> "", Mid(J項目34, 1, 2).Replace("'", "''"), "") & "'"
+                        S = S & ",J200309 = '" & If(J項目34.Trim <> "", Mid(J項目34, 3, 2).Replace("'", "''"), "") & "'"
+                        S = S & ",J200409 = '" & If(J項目34.Trim <> "", Mid(J項目34, 5, 2).Replace("'", "''"), "") & "'"
                         If wNENDO.Trim <> "" And J項目34.Trim <> "" Then
-                            S = S & ",J204009 = '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & J項目34.Trim & "'") & "'"
+                            S = S & ",J204009 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & J項目34.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             S = S & ",J204009 = ''"
                         End If
@@ -620,12 +620,12 @@ Partial Public Class FPDCLASSjH30
                             S = S & "," & Val(JISYFDW2(8, i1)) '受診者数（基本的な情報）
                             S = S & "," & Val(JISYFDW2(9, i1)) '受診率）
                             '行1・特定健診の実施に関する達成状況
-                            S = S & ", '" & JISYFDW2(10, i1) & "'" 'Y
-                            S = S & ",'" & If(L項目4.Trim <> "", L項目4.Substring(0, 2), "") & "'"
-                            S = S & ",'" & If(L項目4.Trim <> "", L項目4.Substring(2, 2), "") & "'"
-                            S = S & ",'" & If(L項目4.Trim <> "", L項目4.Substring(4, 2), "") & "'"
+                            S = S & ", '" & Replace(JISYFDW2(10, i1), "'", "''") & "'" 'Y
+                            S = S & ",'" & If(L項目4.Trim <> "", Mid(L項目4, 1, 2).Replace("'", "''"), "") & "'"
+                            S = S & ",'" & If(L項目4.Trim <> "", Mid(L項目4, 3, 2).Replace("'", "''"), "") & "'"
+                            S = S & ",'" & If(L項目4.Trim <> "", Mid(L項目4, 5, 2).Replace("'", "''"), "") & "'"
                             If wNENDO.Trim <> "" And L項目4.Trim <> "" Then
-                                S = S & ", '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目4.Trim & "'") & "'"
+                                S = S & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目4.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 S = S & ",''"
                             End If
@@ -633,12 +633,12 @@ Partial Public Class FPDCLASSjH30
                             S = S & "," & Val(JISYFDW2(12, i1)) / 100000 ' 対象者数
                             S = S & "," & Val(JISYFDW2(13, i1)) ' 対象率
                             '行2・
-                            S = S & ", '" & JISYFDW2(14, i1) & "'" 'Y
-                            S = S & ",'" & If(L項目5.Trim <> "", L項目5.Substring(0, 2), "") & "'"
-                            S = S & ",'" & If(L項目5.Trim <> "", L項目5.Substring(2, 2), "") & "'"
-                            S = S & ",'" & If(L項目5.Trim <> "", L項目5.Substring(4, 2), "") & "'"
+                            S = S & ", '" & Replace(JISYFDW2(14, i1), "'", "''") & "'" 'Y
+                            S = S & ",'" & If(L項目5.Trim <> "", Mid(L項目5, 1, 2).Replace("'", "''"), "") & "'"
+                            S = S & ",'" & If(L項目5.Trim <> "", Mid(L項目5, 3, 2).Replace("'", "''"), "") & "'"
+                            S = S & ",'" & If(L項目5.Trim <> "", Mid(L項目5, 5, 2).Replace("'", "''"), "") & "'"
                             If wNENDO.Trim <> "" And L項目5.Trim <> "" Then
-                                S = S & ", '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目5.Trim & "'") & "'"
+                                S = S & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目5.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 S = S & ",''"
                             End If
@@ -646,12 +646,12 @@ Partial Public Class FPDCLASSjH30
                             S = S & "," & Val(JISYFDW2(16, i1)) / 100000 ' 対象者数
                             S = S & "," & Val(JISYFDW2(17, i1)) ' 対象率
                             '行3・
-                            S = S & ", '" & JISYFDW2(18, i1) & "'" 'Y
-                            S = S & ",'" & If(L項目6.Trim <> "", L項目6.Substring(0, 2), "") & "'"
-                            S = S & ",'" & If(L項目6.Trim <> "", L項目6.Substring(2, 2), "") & "'"
-                            S = S & ",'" & If(L項目6.Trim <> "", L項目6.Substring(4, 2), "") & "'"
+                            S = S & ", '" & Replace(JISYFDW2(18, i1), "'", "''") & "'" 'Y
+                            S = S & ",'" & If(L項目6.Trim <> "", Mid(L項目6, 1, 2).Replace("'", "''"), "") & "'"
+                            S = S & ",'" & If(L項目6.Trim <> "", Mid(L項目6, 3, 2).Replace("'", "''"), "") & "'"
+                            S = S & ",'" & If(L項目6.Trim <> "", Mid(L項目6, 5, 2).Replace("'", "''"), "") & "'"
                             If wNENDO.Trim <> "" And L項目6.Trim <> "" Then
-                                S = S & ", '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目6.Trim & "'") & "'"
+                                S = S & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目6.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 S = S & ",''"
                             End If
@@ -659,12 +659,12 @@ Partial Public Class FPDCLASSjH30
                             S = S & "," & Val(JISYFDW2(20, i1)) / 100000 ' 対象者数
                             S = S & "," & Val(JISYFDW2(21, i1)) ' 対象率
                             '行4・
-                            S = S & ", '" & JISYFDW2(22, i1) & "'" 'Y
-                            S = S & ",'" & If(L項目7.Trim <> "", L項目7.Substring(0, 2), "") & "'"
-                            S = S & ",'" & If(L項目7.Trim <> "", L項目7.Substring(2, 2), "") & "'"
-                            S = S & ",'" & If(L項目7.Trim <> "", L項目7.Substring(4, 2), "") & "'"
+                            S = S & ", '" & Replace(JISYFDW2(22, i1), "'", "''") & "'" 'Y
+                            S = S & ",'" & If(L項目7.Trim <> "", Mid(L項目7, 1, 2).Replace("'", "''"), "") & "'"
+                            S = S & ",'" & If(L項目7.Trim <> "", Mid(L項目7, 3, 2).Replace("'", "''"), "") & "'"
+                            S = S & ",'" & If(L項目7.Trim <> "", Mid(L項目7, 5, 2).Replace("'", "''"), "") & "'"
                             If wNENDO.Trim <> "" And L項目7.Trim <> "" Then
-                                S = S & ", '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目7.Trim & "'") & "'"
+                                S = S & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目7.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 S = S & ",''"
                             End If
@@ -672,12 +672,12 @@ Partial Public Class FPDCLASSjH30
                             S = S & "," & Val(JISYFDW2(24, i1)) / 100000 ' 対象者数
                             S = S & "," & Val(JISYFDW2(25, i1)) ' 対象率
                             '行5・
-                            S = S & ", '" & JISYFDW2(26, i1) & "'" 'Y
-                            S = S & ",'" & If(L項目8.Trim <> "", L項目8.Substring(0, 2), "") & "'"
-                            S = S & ",'" & If(L項目8.Trim <> "", L項目8.Substring(2, 2), "") & "'"
-                            S = S & ",'" & If(L項目8.Trim <> "", L項目8.Substring(4, 2), "") & "'"
+                            S = S & ", '" & Replace(JISYFDW2(26, i1), "'", "''") & "'" 'Y
+                            S = S & ",'" & If(L項目8.Trim <> "", Mid(L項目8, 1, 2).Replace("'", "''"), "") & "'"
+                            S = S & ",'" & If(L項目8.Trim <> "", Mid(L項目8, 3, 2).Replace("'", "''"), "") & "'"
+                            S = S & ",'" & If(L項目8.Trim <> "", Mid(L項目8, 5, 2).Replace("'", "''"), "") & "'"
                             If wNENDO.Trim <> "" And L項目8.Trim <> "" Then
-                                S = S & ", '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目8.Trim & "'") & "'"
+                                S = S & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目8.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 S = S & ",''"
                             End If
@@ -685,12 +685,12 @@ Partial Public Class FPDCLASSjH30
                             S = S & "," & Val(JISYFDW2(28, i1)) / 100000 ' 対象者数
                             S = S & "," & Val(JISYFDW2(29, i1)) ' 対象率
                             '行6・
-                            S = S & ", '" & JISYFDW2(30, i1) & "'" 'Y
-                            S = S & ",'" & If(L項目9.Trim <> "", L項目9.Substring(0, 2), "") & "'"
-                            S = S & ",'" & If(L項目9.Trim <> "", L項目9.Substring(2, 2), "") & "'"
-                            S = S & ",'" & If(L項目9.Trim <> "", L項目9.Substring(4, 2), "") & "'"
+                            S = S & ", '" & Replace(JISYFDW2(30, i1), "'", "''") & "'" 'Y
+                            S = S & ",'" & If(L項目9.Trim <> "", Mid(L項目9, 1, 2).Replace("'", "''"), "") & "'"
+                            S = S & ",'" & If(L項目9.Trim <> "", Mid(L項目9, 3, 2).Replace("'", "''"), "") & "'"
+                            S = S & ",'" & If(L項目9.Trim <> "", Mid(L項目9, 5, 2).Replace("'", "''"), "") & "'"
                             If wNENDO.Trim <> "" And L項目9.Trim <> "" Then
-                                S = S & ", '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目9.Trim & "'") & "'"
+                                S = S & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目9.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 S = S & ",''"
                             End If
@@ -698,12 +698,12 @@ Partial Public Class FPDCLASSjH30
                             S = S & "," & Val(JISYFDW2(32, i1)) / 100000 ' 対象者数
                             S = S & "," & Val(JISYFDW2(33, i1)) ' 対象率
                             '行7・
-                            S = S & ", '" & JISYFDW2(34, i1) & "'" 'Y
-                            S = S & ",'" & If(L項目10.Trim <> "", L項目10.Substring(0, 2), "") & "'"
-                            S = S & ",'" & If(L項目10.Trim <> "", L項目10.Substring(2, 2), "") & "'"
-                            S = S & ",'" & If(L項目10.Trim <> "", L項目10.Substring(4, 2), "") & "'"
+                            S = S & ", '" & Replace(JISYFDW2(34, i1), "'", "''") & "'" 'Y
+                            S = S & ",'" & If(L項目10.Trim <> "", Mid(L項目10, 1, 2).Replace("'", "''"), "") & "'"
+                            S = S & ",'" & If(L項目10.Trim <> "", Mid(L項目10, 3, 2).Replace("'", "''"), "") & "'"
+                            S = S & ",'" & If(L項目10.Trim <> "", Mid(L項目10, 5, 2).Replace("'", "''"), "") & "'"
                             If wNENDO.Trim <> "" And L項目10.Trim <> "" Then
-                                S = S & ", '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目10.Trim & "'") & "'"
+                                S = S & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目10.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 S = S & ",''"
                             End If
@@ -711,12 +711,12 @@ Partial Public Class FPDCLASSjH30
                             S = S & "," & Val(JISYFDW2(36, i1)) / 100000 ' 対象者数
                             S = S & "," & Val(JISYFDW2(37, i1)) ' 対象率
                             '行8 ･
-                            S = S & ", '" & JISYFDW2(38, i1) & "'" 'Y
-                            S = S & ",'" & If(L項目11.Trim <> "", L項目11.Substring(0, 2), "") & "'"
-                            S = S & ",'" & If(L項目11.Trim <> "", L項目11.Substring(2, 2), "") & "'"
-                            S = S & ",'" & If(L項目11.Trim <> "", L項目11.Substring(4, 2), "") & "'"
+                            S = S & ", '" & Replace(JISYFDW2(38, i1), "'", "''") & "'" 'Y
+                            S = S & ",'" & If(L項目11.Trim <> "", Mid(L項目11, 1, 2).Replace("'", "''"), "") & "'"
+                            S = S & ",'" & If(L項目11.Trim <> "", Mid(L項目11, 3, 2).Replace("'", "''"), "") & "'"
+                            S = S & ",'" & If(L項目11.Trim <> "", Mid(L項目11, 5, 2).Replace("'", "''"), "") & "'"
                             If wNENDO.Trim <> "" And L項目11.Trim <> "" Then
-                                S = S & ", '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目11.Trim & "'") & "'"
+                                S = S & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目11.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 S = S & ",''"
                             End If
@@ -724,12 +724,12 @@ Partial Public Class FPDCLASSjH30
                             S = S & "," & Val(JISYFDW2(40, i1)) / 100000 ' 対象者数
                             S = S & "," & Val(JISYFDW2(41, i1)) ' 対象率
                             '行9 その他 記入項目
-                            S = S & ", '" & JISYFDW2(42, i1) & "'" 'Y
-                            S = S & ",'" & If(L項目12.Trim <> "", L項目12.Substring(0, 2), "") & "'"
-                            S = S & ",'" & If(L項目12.Trim <> "", L項目12.Substring(2, 2), "") & "'"
-                            S = S & ",'" & If(L項目12.Trim <> "", L項目12.Substring(4, 2), "") & "'"
+                            S = S & ", '" & Replace(JISYFDW2(42, i1), "'", "''") & "'" 'Y
+                            S = S & ",'" & If(L項目12.Trim <> "", Mid(L項目12, 1, 2).Replace("'", "''"), "") & "'"
+                            S = S & ",'" & If(L項目12.Trim <> "", Mid(L項目12, 3, 2).Replace("'", "''"), "") & "'"
+                            S = S & ",'" & If(L項目12.Trim <> "", Mid(L項目12, 5, 2).Replace("'", "''"), "") & "'"
                             If wNENDO.Trim <> "" And L項目12.Trim <> "" Then
-                                S = S & ", '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目12.Trim & "'") & "'"
+                                S = S & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目12.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 S = S & ",''"
                             End If
@@ -737,12 +737,12 @@ Partial Public Class FPDCLASSjH30
                             S = S & "," & Val(JISYFDW2(44, i1)) / 100000 ' 対象者数
                             S = S & "," & Val(JISYFDW2(45, i1)) ' 対象率
                             '行10 その他 記入項目
-                            S = S & ", '" & JISYFDW2(46, i1) & "'" 'Y
-                            S = S & ",'" & If(L項目13.Trim <> "", L項目13.Substring(0, 2), "") & "'"
-                            S = S & ",'" & If(L項目13.Trim <> "", L項目13.Substring(2, 2), "") & "'"
-                            S = S & ",'" & If(L項目13.Trim <> "", L項目13.Substring(4, 2), "") & "'"
+                            S = S & ", '" & Replace(JISYFDW2(46, i1), "'", "''") & "'" 'Y
+                            S = S & ",'" & If(L項目13.Trim <> "", Mid(L項目13, 1, 2).Replace("'", "''"), "") & "'"
+                            S = S & ",'" & If(L項目13.Trim <> "", Mid(L項目13, 3, 2).Replace("'", "''"), "") & "'"
+                            S = S & ",'" & If(L項目13.Trim <> "", Mid(L項目13, 5, 2).Replace("'", "''"), "") & "'"
                             If wNENDO.Trim <> "" And L項目13.Trim <> "" Then
-                                S = S & ", '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目13.Trim & "'") & "'"
+                                S = S & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目13.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 S = S & ",''"
                             End If
@@ -750,12 +750,12 @@ Partial Public Class FPDCLASSjH30
                             S = S & "," & Val(JISYFDW2(48, i1)) / 100000 ' 対象者数
                             S = S & "," & Val(JISYFDW2(49, i1)) ' 対象率
                             '行11 その他 記入項目
-                            S = S & ", '" & JISYFDW2(50, i1) & "'" 'Y
-                            S = S & ",'" & If(L項目14.Trim <> "", L項目14.Substring(0, 2), "") & "'"
-                            S = S & ",'" & If(L項目14.Trim <> "", L項目14.Substring(2, 2), "") & "'"
-                            S = S & ",'" & If(L項目14.Trim <> "", L項目14.Substring(4, 2), "") & "'"
+                            S = S & ", '" & Replace(JISYFDW2(50, i1), "'", "''") & "'" 'Y
+                            S = S & ",'" & If(L項目14.Trim <> "", Mid(L項目14, 1, 2).Replace("'", "''"), "") & "'"
+                            S = S & ",'" & If(L項目14.Trim <> "", Mid(L項目14, 3, 2).Replace("'", "''"), "") & "'"
+                            S = S & ",'" & If(L項目14.Trim <> "", Mid(L項目14, 5, 2).Replace("'", "''"), "") & "'"
                             If wNENDO.Trim <> "" And L項目14.Trim <> "" Then
-                                S = S & ", '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目14.Trim & "'") & "'"
+                                S = S & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目14.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 S = S & ",''"
                             End If
@@ -763,12 +763,12 @@ Partial Public Class FPDCLASSjH30
                             S = S & "," & Val(JISYFDW2(52, i1)) / 100000 ' 対象者数
                             S = S & "," & Val(JISYFDW2(53, i1)) ' 対象率
                             '行12 その他 記入項目
-                            S = S & ", '" & JISYFDW2(54, i1) & "'" 'Y
-                            S = S & ",'" & If(L項目15.Trim <> "", L項目15.Substring(0, 2), "") & "'"
-                            S = S & ",'" & If(L項目15.Trim <> "", L項目15.Substring(2, 2), "") & "'"
-                            S = S & ",'" & If(L項目15.Trim <> "", L項目15.Substring(4, 2), "") & "'"
+                            S = S & ", '" & Replace(JISYFDW2(54, i1), "'", "''") & "'" 'Y
+                            S = S & ",'" & If(L項目15.Trim <> "", Mid(L項目15, 1, 2).Replace("'", "''"), "") & "'"
+                            S = S & ",'" & If(L項目15.Trim <> "", Mid(L項目15, 3, 2).Replace("'", "''"), "") & "'"
+                            S = S & ",'" & If(L項目15.Trim <> "", Mid(L項目15, 5, 2).Replace("'", "''"), "") & "'"
                             If wNENDO.Trim <> "" And L項目15.Trim <> "" Then
-                                S = S & ", '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目15.Trim & "'") & "'"
+                                S = S & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目15.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 S = S & ",''"
                             End If
@@ -776,12 +776,12 @@ Partial Public Class FPDCLASSjH30
                             S = S & "," & Val(JISYFDW2(56, i1)) / 100000 ' 対象者数
                             S = S & "," & Val(JISYFDW2(57, i1)) ' 対象率
                             '行13 その他 記入項目
-                            S = S & ", '" & JISYFDW2(58, i1) & "'" 'Y
-                            S = S & ",'" & If(L項目16.Trim <> "", L項目16.Substring(0, 2), "") & "'"
-                            S = S & ",'" & If(L項目16.Trim <> "", L項目16.Substring(2, 2), "") & "'"
-                            S = S & ",'" & If(L項目16.Trim <> "", L項目16.Substring(4, 2), "") & "'"
+                            S = S & ", '" & Replace(JISYFDW2(58, i1), "'", "''") & "'" 'Y
+                            S = S & ",'" & If(L項目16.Trim <> "", Mid(L項目16, 1, 2).Replace("'", "''"), "") & "'"
+                            S = S & ",'" & If(L項目16.Trim <> "", Mid(L項目16, 3, 2).Replace("'", "''"), "") & "'"
+                            S = S & ",'" & If(L項目16.Trim <> "", Mid(L項目16, 5, 2).Replace("'", "''"), "") & "'"
                             If wNENDO.Trim <> "" And L項目16.Trim <> "" Then
-                                S = S & ", '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目16.Trim & "'") & "'"
+                                S = S & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目16.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 S = S & ",''"
                             End If
@@ -789,12 +789,12 @@ Partial Public Class FPDCLASSjH30
                             S = S & "," & Val(JISYFDW2(60, i1)) / 100000 ' 対象者数
                             S = S & "," & Val(JISYFDW2(61, i1)) ' 対象率
                             '行14 その他 記入項目
-                            S = S & ", '" & JISYFDW2(62, i1) & "'" 'Y
-                            S = S & ",'" & If(L項目17.Trim <> "", L項目17.Substring(0, 2), "") & "'"
-                            S = S & ",'" & If(L項目17.Trim <> "", L項目17.Substring(2, 2), "") & "'"
-                            S = S & ",'" & If(L項目17.Trim <> "", L項目17.Substring(4, 2), "") & "'"
+                            S = S & ", '" & Replace(JISYFDW2(62, i1), "'", "''") & "'" 'Y
+                            S = S & ",'" & If(L項目17.Trim <> "", Mid(L項目17, 1, 2).Replace("'", "''"), "") & "'"
+                            S = S & ",'" & If(L項目17.Trim <> "", Mid(L項目17, 3, 2).Replace("'", "''"), "") & "'"
+                            S = S & ",'" & If(L項目17.Trim <> "", Mid(L項目17, 5, 2).Replace("'", "''"), "") & "'"
                             If wNENDO.Trim <> "" And L項目17.Trim <> "" Then
-                                S = S & ", '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目17.Trim & "'") & "'"
+                                S = S & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目17.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 S = S & ",''"
                             End If
@@ -802,12 +802,12 @@ Partial Public Class FPDCLASSjH30
                             S = S & "," & Val(JISYFDW2(64, i1)) / 100000 ' 対象者数
                             S = S & "," & Val(JISYFDW2(65, i1)) ' 対象率
                             '行15 その他 記入項目
-                            S = S & ", '" & JISYFDW2(66, i1) & "'" 'Y
-                            S = S & ",'" & If(L項目18.Trim <> "", L項目18.Substring(0, 2), "") & "'"
-                            S = S & ",'" & If(L項目18.Trim <> "", L項目18.Substring(2, 2), "") & "'"
-                            S = S & ",'" & If(L項目18.Trim <> "", L項目18.Substring(4, 2), "") & "'"
+                            S = S & ", '" & Replace(JISYFDW2(66, i1), "'", "''") & "'" 'Y
+                            S = S & ",'" & If(L項目18.Trim <> "", Mid(L項目18, 1, 2).Replace("'", "''"), "") & "'"
+                            S = S & ",'" & If(L項目18.Trim <> "", Mid(L項目18, 3, 2).Replace("'", "''"), "") & "'"
+                            S = S & ",'" & If(L項目18.Trim <> "", Mid(L項目18, 5, 2).Replace("'", "''"), "") & "'"
                             If wNENDO.Trim <> "" And L項目18.Trim <> "" Then
-                                S = S & ", '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目18.Trim & "'") & "'"
+                                S = S & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目18.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 S = S & ",''"
                             End If
@@ -822,108 +822,108 @@ Partial Public Class FPDCLASSjH30
                             '支援上の参考となる情報項目
                             S = S & "," & Val(L別項目(0))
                             S = S & "," & Val(L別項目(1))
-                            S = S & ", '" & L別項目(2) & "'"
-                            S = S & ",'" & If(J項目2.Trim <> "", J項目2.Substring(0, 2), "") & "'"
-                            S = S & ",'" & If(J項目2.Trim <> "", J項目2.Substring(2, 2), "") & "'"
-                            S = S & ",'" & If(J項目2.Trim <> "", J項目2.Substring(4, 2), "") & "'"
+                            S = S & ", '" & Replace(L別項目(2), "'", "''") & "'"
+                            S = S & ",'" & If(J項目2.Trim <> "", Mid(J項目2, 1, 2).Replace("'", "''"), "") & "'"
+                            S = S & ",'" & If(J項目2.Trim <> "", Mid(J項目2, 3, 2).Replace("'", "''"), "") & "'"
+                            S = S & ",'" & If(J項目2.Trim <> "", Mid(J項目2, 5, 2).Replace("'", "''"), "") & "'"
                             If wNENDO.Trim <> "" And J項目2.Trim <> "" Then
-                                S = S & ", '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & J項目2.Trim & "'") & "'"
+                                S = S & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & J項目2.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 S = S & ",''"
                             End If
                             S = S & "," & Val(L別項目(3)) ' 申込者(数)
                             S = S & "," & Val(L別項目(4)) / 100000 ' 対象者数
                             S = S & "," & Val(L別項目(5)) ' 対象率
-                            S = S & ", '" & L別項目(6) & "'"
-                            S = S & ",'" & If(J項目6.Trim <> "", J項目6.Substring(0, 2), "") & "'"
-                            S = S & ",'" & If(J項目6.Trim <> "", J項目6.Substring(2, 2), "") & "'"
-                            S = S & ",'" & If(J項目6.Trim <> "", J項目6.Substring(4, 2), "") & "'"
+                            S = S & ", '" & Replace(L別項目(6), "'", "''") & "'"
+                            S = S & ",'" & If(J項目6.Trim <> "", Mid(J項目6, 1, 2).Replace("'", "''"), "") & "'"
+                            S = S & ",'" & If(J項目6.Trim <> "", Mid(J項目6, 3, 2).Replace("'", "''"), "") & "'"
+                            S = S & ",'" & If(J項目6.Trim <> "", Mid(J項目6, 5, 2).Replace("'", "''"), "") & "'"
                             If wNENDO.Trim <> "" And J項目6.Trim <> "" Then
-                                S = S & ", '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & J項目6.Trim & "'") & "'"
+                                S = S & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & J項目6.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 S = S & ",''"
                             End If
                             S = S & "," & Val(L別項目(7)) ' 申込者(数)
                             S = S & "," & Val(L別項目(8)) / 100000 ' 対象者数
                             S = S & "," & Val(L別項目(9)) ' 対象率
-                            S = S & ", '" & L別項目(10) & "'"
-                            S = S & ",'" & If(J項目10.Trim <> "", J項目10.Substring(0, 2), "") & "'"
-                            S = S & ",'" & If(J項目10.Trim <> "", J項目10.Substring(2, 2), "") & "'"
-                            S = S & ",'" & If(J項目10.Trim <> "", J項目10.Substring(4, 2), "") & "'"
+                            S = S & ", '" & Replace(L別項目(10), "'", "''") & "'"
+                            S = S & ",'" & If(J項目10.Trim <> "", Mid(J項目10, 1, 2).Replace("'", "''"), "") & "'"
+                            S = S & ",'" & If(J項目10.Trim <> "", Mid(J項目10, 3, 2).Replace("'", "''"), "") & "'"
+                            S = S & ",'" & If(J項目10.Trim <> "", Mid(J項目10, 5, 2).Replace("'", "''"), "") & "'"
                             If wNENDO.Trim <> "" And J項目10.Trim <> "" Then
-                                S = S & ", '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & J項目10.Trim & "'") & "'"
+                                S = S & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & J項目10.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 S = S & ",''"
                             End If
                             S = S & "," & Val(L別項目(11)) ' 申込者(数)
                             S = S & "," & Val(L別項目(12)) / 100000 ' 対象者数
                             S = S & "," & Val(L別項目(13)) ' 対象率
-                            S = S & ", '" & L別項目(14) & "'"
-                            S = S & ",'" & If(J項目14.Trim <> "", J項目14.Substring(0, 2), "") & "'"
-                            S = S & ",'" & If(J項目14.Trim <> "", J項目14.Substring(2, 2), "") & "'"
-                            S = S & ",'" & If(J項目14.Trim <> "", J項目14.Substring(4, 2), "") & "'"
+                            S = S & ", '" & Replace(L別項目(14), "'", "''") & "'"
+                            S = S & ",'" & If(J項目14.Trim <> "", Mid(J項目14, 1, 2).Replace("'", "''"), "") & "'"
+                            S = S & ",'" & If(J項目14.Trim <> "", Mid(J項目14, 3, 2).Replace("'", "''"), "") & "'"
+                            S = S & ",'" & If(J項目14.Trim <> "", Mid(J項目14, 5, 2).Replace("'", "''"), "") & "'"
                             If wNENDO.Trim <> "" And J項目14.Trim <> "" Then
-                                S = S & ", '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & J項目14.Trim & "'") & "'"
+                                S = S & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & J項目14.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 S = S & ",''"
                             End If
                             S = S & "," & Val(L別項目(15)) ' 申込者(数)
                             S = S & "," & Val(L別項目(16)) / 100000 ' 対象者数
                             S = S & "," & Val(L別項目(17)) ' 対象率
-                            S = S & ", '" & L別項目(18) & "'"
-                            S = S & ",'" & If(J項目18.Trim <> "", J項目18.Substring(0, 2), "") & "'"
-                            S = S & ",'" & If(J項目18.Trim <> "", J項目18.Substring(2, 2), "") & "'"
-                            S = S & ",'" & If(J項目18.Trim <> "", J項目18.Substring(4, 2), "") & "'"
+                            S = S & ", '" & Replace(L別項目(18), "'", "''") & "'"
+                            S = S & ",'" & If(J項目18.Trim <> "", Mid(J項目18, 1, 2).Replace("'", "''"), "") & "'"
+                            S = S & ",'" & If(J項目18.Trim <> "", Mid(J項目18, 3, 2).Replace("'", "''"), "") & "'"
+                            S = S & ",'" & If(J項目18.Trim <> "", Mid(J項目18, 5, 2).Replace("'", "''"), "") & "'"
                             If wNENDO.Trim <> "" And J項目18.Trim <> "" Then
-                                S = S & ", '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & J項目18.Trim & "'") & "'"
+                                S = S & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & J項目18.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 S = S & ",''"
                             End If
                             S = S & "," & Val(L別項目(19)) ' 申込者(数)
                             S = S & "," & Val(L別項目(20)) / 100000 ' 対象者数
                             S = S & "," & Val(L別項目(21)) ' 対象率
-                            S = S & ", '" & L別項目(22) & "'"
-                            S = S & ",'" & If(J項目22.Trim <> "", J項目22.Substring(0, 2), "") & "'"
-                            S = S & ",'" & If(J項目22.Trim <> "", J項目22.Substring(2, 2), "") & "'"
-                            S = S & ",'" & If(J項目22.Trim <> "", J項目22.Substring(4, 2), "") & "'"
+                            S = S & ", '" & Replace(L別項目(22), "'", "''") & "'"
+                            S = S & ",'" & If(J項目22.Trim <> "", Mid(J項目22, 1, 2).Replace("'", "''"), "") & "'"
+                            S = S & ",'" & If(J項目22.Trim <> "", Mid(J項目22, 3, 2).Replace("'", "''"), "") & "'"
+                            S = S & ",'" & If(J項目22.Trim <> "", Mid(J項目22, 5, 2).Replace("'", "''"), "") & "'"
                             If wNENDO.Trim <> "" And J項目22.Trim <> "" Then
-                                S = S & ", '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & J項目22.Trim & "'") & "'"
+                                S = S & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & J項目22.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 S = S & ",''"
                             End If
                             S = S & "," & Val(L別項目(23)) ' 申込者(数)
                             S = S & "," & Val(L別項目(24)) / 100000 ' 対象者数
                             S = S & "," & Val(L別項目(25)) ' 対象率
-                            S = S & ", '" & L別項目(26) & "'"
-                            S = S & ",'" & If(J項目26.Trim <> "", J項目26.Substring(0, 2), "") & "'"
-                            S = S & ",'" & If(J項目26.Trim <> "", J項目26.Substring(2, 2), "") & "'"
-                            S = S & ",'" & If(J項目26.Trim <> "", J項目26.Substring(4, 2), "") & "'"
+                            S = S & ", '" & Replace(L別項目(26), "'", "''") & "'"
+                            S = S & ",'" & If(J項目26.Trim <> "", Mid(J項目26, 1, 2).Replace("'", "''"), "") & "'"
+                            S = S & ",'" & If(J項目26.Trim <> "", Mid(J項目26, 3, 2).Replace("'", "''"), "") & "'"
+                            S = S & ",'" & If(J項目26.Trim <> "", Mid(J項目26, 5, 2).Replace("'", "''"), "") & "'"
                             If wNENDO.Trim <> "" And J項目26.Trim <> "" Then
-                                S = S & ", '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & J項目26.Trim & "'") & "'"
+                                S = S & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & J項目26.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 S = S & ",''"
                             End If
                             S = S & "," & Val(L別項目(27)) ' 申込者(数)
                             S = S & "," & Val(L別項目(28)) / 100000 ' 対象者数
                             S = S & "," & Val(L別項目(29)) ' 対象率
-                            S = S & ", '" & L別項目(30) & "'"
-                            S = S & ",'" & If(J項目30.Trim <> "", J項目30.Substring(0, 2), "") & "'"
-                            S = S & ",'" & If(J項目30.Trim <> "", J項目30.Substring(2, 2), "") & "'"
-                            S = S & ",'" & If(J項目30.Trim <> "", J項目30.Substring(4, 2), "") & "'"
+                            S = S & ", '" & Replace(L別項目(30), "'", "''") & "'"
+                            S = S & ",'" & If(J項目30.Trim <> "", Mid(J項目30, 1, 2).Replace("'", "''"), "") & "'"
+                            S = S & ",'" & If(J項目30.Trim <> "", Mid(J項目30, 3, 2).Replace("'", "''"), "") & "'"
+                            S = S & ",'" & If(J項目30.Trim <> "", Mid(J項目30, 5, 2).Replace("'", "''"), "") & "'"
                             If wNENDO.Trim <> "" And J項目30.Trim <> "" Then
-                                S = S & ", '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & J項目30.Trim & "'") & "'"
+                                S = S & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & J項目30.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 S = S & ",''"
                             End If
                             S = S & "," & Val(L別項目(31)) ' 申込者(数)
                             S = S & "," & Val(L別項目(32)) / 100000 ' 対象者数
                             S = S & "," & Val(L別項目(33)) ' 対象率
-                            S = S & ", '" & L別項目(34) & "'"
-                            S = S & ",'" & If(J項目34.Trim <> "", J項目34.Substring(0, 2), "") & "'"
-                            S = S & ",'" & If(J項目34.Trim <> "", J項目34.Substring(2, 2), "") & "'"
-                            S = S & ",'" & If(J項目34.Trim <> "", J項目34.Substring(4, 2), "") & "'"
+                            S = S & ", '" & Replace(L別項目(34), "'", "''") & "'"
+                            S = S & ",'" & If(J項目34.Trim <> "", Mid(J項目34, 1, 2).Replace("'", "''"), "") & "'"
+                            S = S & ",'" & If(J項目34.Trim <> "", Mid(J項目34, 3, 2).Replace("'", "''"), "") & "'"
+                            S = S & ",'" & If(J項目34.Trim <> "", Mid(J項目34, 5, 2).Replace("'", "''"), "") & "'"
                             If wNENDO.Trim <> "" And J項目34.Trim <> "" Then
-                                S = S & ", '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & J項目34.Trim & "'") & "'"
+                                S = S & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & J項目34.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 S = S & ",''"
                             End If

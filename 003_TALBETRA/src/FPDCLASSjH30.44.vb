@@ -108,13 +108,13 @@ Partial Public Class FPDCLASSjH30
                 SQLSTR = SQLSTR & ",J3031 = " & Val(JISYFDW2(9, IntI))
                 SQLSTR = SQLSTR & ",J300101 = '" & SqlEsc(JISYFDW2(10, IntI)) & "'"
                 ' A non-blank code is cut from its untrimmed text into three two-character parts,
-                ' e.g. "010203" gives "01", "02", "03". It must be at least six characters long. A
-                ' shorter non-blank code throws ArgumentOutOfRangeException, and a Nothing cell
+                ' e.g. "010203" gives "01", "02", "03". A shorter non-blank code gives shorter or
+                ' empty parts, and a Nothing cell
                 ' throws on .Trim. An all-blank code gives three empty strings. The same pattern
                 ' repeats for all eighteen code groups in both statements.
-                SQLSTR = SQLSTR & ",J300201 = '" & SqlEsc(If(W地域支援事業名.Trim <> "", W地域支援事業名.Substring(0, 2), "")) & "'"
-                SQLSTR = SQLSTR & ",J300301 = '" & SqlEsc(If(W地域支援事業名.Trim <> "", W地域支援事業名.Substring(2, 2), "")) & "'"
-                SQLSTR = SQLSTR & ",J300401 = '" & SqlEsc(If(W地域支援事業名.Trim <> "", W地域支援事業名.Substring(4, 2), "")) & "'"
+                SQLSTR = SQLSTR & ",J300201 = '" & SqlEsc(If(W地域支援事業名.Trim <> "", Mid(W地域支援事業名, 1, 2), "")) & "'"
+                SQLSTR = SQLSTR & ",J300301 = '" & SqlEsc(If(W地域支援事業名.Trim <> "", Mid(W地域支援事業名, 3, 2), "")) & "'"
+                SQLSTR = SQLSTR & ",J300401 = '" & SqlEsc(If(W地域支援事業名.Trim <> "", Mid(W地域支援事業名, 5, 2), "")) & "'"
                 ' w年度文字 is always eight digits, so only the code decides this test. A blank code
                 ' stores an empty name without calling Refer. The lookup uses the trimmed code,
                 ' while the three parts above use the untrimmed one. NENDO in 附表事業名 must match
@@ -132,9 +132,9 @@ Partial Public Class FPDCLASSjH30
                 SQLSTR = SQLSTR & ",J304401 = " & Val(JISYFDW2(12, IntI)) / 100000
                 SQLSTR = SQLSTR & ",J304501 = " & Val(JISYFDW2(13, IntI))
                 SQLSTR = SQLSTR & ",J300102 = '" & SqlEsc(JISYFDW2(14, IntI)) & "'"
-                SQLSTR = SQLSTR & ",J300202 = '" & SqlEsc(If(W要支援者.Trim <> "", W要支援者.Substring(0, 2), "")) & "'"
-                SQLSTR = SQLSTR & ",J300302 = '" & SqlEsc(If(W要支援者.Trim <> "", W要支援者.Substring(2, 2), "")) & "'"
-                SQLSTR = SQLSTR & ",J300402 = '" & SqlEsc(If(W要支援者.Trim <> "", W要支援者.Substring(4, 2), "")) & "'"
+                SQLSTR = SQLSTR & ",J300202 = '" & SqlEsc(If(W要支援者.Trim <> "", Mid(W要支援者, 1, 2), "")) & "'"
+                SQLSTR = SQLSTR & ",J300302 = '" & SqlEsc(If(W要支援者.Trim <> "", Mid(W要支援者, 3, 2), "")) & "'"
+                SQLSTR = SQLSTR & ",J300402 = '" & SqlEsc(If(W要支援者.Trim <> "", Mid(W要支援者, 5, 2), "")) & "'"
                 If w年度文字.Trim <> "" And W要支援者.Trim <> "" Then
                     SQLSTR = SQLSTR & ",J304002 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W要支援者.Trim & "'")) & "'"
                 Else
@@ -144,9 +144,9 @@ Partial Public Class FPDCLASSjH30
                 SQLSTR = SQLSTR & ",J304402 = " & Val(JISYFDW2(16, IntI)) / 100000
                 SQLSTR = SQLSTR & ",J304502 = " & Val(JISYFDW2(17, IntI))
                 SQLSTR = SQLSTR & ",J300103 = '" & SqlEsc(JISYFDW2(18, IntI)) & "'"
-                SQLSTR = SQLSTR & ",J300203 = '" & SqlEsc(If(W事業対象者.Trim <> "", W事業対象者.Substring(0, 2), "")) & "'"
-                SQLSTR = SQLSTR & ",J300303 = '" & SqlEsc(If(W事業対象者.Trim <> "", W事業対象者.Substring(2, 2), "")) & "'"
-                SQLSTR = SQLSTR & ",J300403 = '" & SqlEsc(If(W事業対象者.Trim <> "", W事業対象者.Substring(4, 2), "")) & "'"
+                SQLSTR = SQLSTR & ",J300203 = '" & SqlEsc(If(W事業対象者.Trim <> "", Mid(W事業対象者, 1, 2), "")) & "'"
+                SQLSTR = SQLSTR & ",J300303 = '" & SqlEsc(If(W事業対象者.Trim <> "", Mid(W事業対象者, 3, 2), "")) & "'"
+                SQLSTR = SQLSTR & ",J300403 = '" & SqlEsc(If(W事業対象者.Trim <> "", Mid(W事業対象者, 5, 2), "")) & "'"
                 If w年度文字.Trim <> "" And W事業対象者.Trim <> "" Then
                     SQLSTR = SQLSTR & ",J304003 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W事業対象者.Trim & "'")) & "'"
                 Else
@@ -156,9 +156,9 @@ Partial Public Class FPDCLASSjH30
                 SQLSTR = SQLSTR & ",J304403 = " & Val(JISYFDW2(20, IntI)) / 100000
                 SQLSTR = SQLSTR & ",J304503 = " & Val(JISYFDW2(21, IntI))
                 SQLSTR = SQLSTR & ",J300104 = '" & SqlEsc(JISYFDW2(22, IntI)) & "'"
-                SQLSTR = SQLSTR & ",J300204 = '" & SqlEsc(If(W一般高齢者.Trim <> "", W一般高齢者.Substring(0, 2), "")) & "'"
-                SQLSTR = SQLSTR & ",J300304 = '" & SqlEsc(If(W一般高齢者.Trim <> "", W一般高齢者.Substring(2, 2), "")) & "'"
-                SQLSTR = SQLSTR & ",J300404 = '" & SqlEsc(If(W一般高齢者.Trim <> "", W一般高齢者.Substring(4, 2), "")) & "'"
+                SQLSTR = SQLSTR & ",J300204 = '" & SqlEsc(If(W一般高齢者.Trim <> "", Mid(W一般高齢者, 1, 2), "")) & "'"
+                SQLSTR = SQLSTR & ",J300304 = '" & SqlEsc(If(W一般高齢者.Trim <> "", Mid(W一般高齢者, 3, 2), "")) & "'"
+                SQLSTR = SQLSTR & ",J300404 = '" & SqlEsc(If(W一般高齢者.Trim <> "", Mid(W一般高齢者, 5, 2), "")) & "'"
                 If w年度文字.Trim <> "" And W一般高齢者.Trim <> "" Then
                     SQLSTR = SQLSTR & ",J304004 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W一般高齢者.Trim & "'")) & "'"
                 Else
@@ -168,9 +168,9 @@ Partial Public Class FPDCLASSjH30
                 SQLSTR = SQLSTR & ",J304404 = " & Val(JISYFDW2(24, IntI)) / 100000
                 SQLSTR = SQLSTR & ",J304504 = " & Val(JISYFDW2(25, IntI))
                 SQLSTR = SQLSTR & ",J300105 = '" & SqlEsc(JISYFDW2(26, IntI)) & "'"
-                SQLSTR = SQLSTR & ",J300205 = '" & SqlEsc(If(W対象者推計数.Trim <> "", W対象者推計数.Substring(0, 2), "")) & "'"
-                SQLSTR = SQLSTR & ",J300305 = '" & SqlEsc(If(W対象者推計数.Trim <> "", W対象者推計数.Substring(2, 2), "")) & "'"
-                SQLSTR = SQLSTR & ",J300405 = '" & SqlEsc(If(W対象者推計数.Trim <> "", W対象者推計数.Substring(4, 2), "")) & "'"
+                SQLSTR = SQLSTR & ",J300205 = '" & SqlEsc(If(W対象者推計数.Trim <> "", Mid(W対象者推計数, 1, 2), "")) & "'"
+                SQLSTR = SQLSTR & ",J300305 = '" & SqlEsc(If(W対象者推計数.Trim <> "", Mid(W対象者推計数, 3, 2), "")) & "'"
+                SQLSTR = SQLSTR & ",J300405 = '" & SqlEsc(If(W対象者推計数.Trim <> "", Mid(W対象者推計数, 5, 2), "")) & "'"
                 If w年度文字.Trim <> "" And W対象者推計数.Trim <> "" Then
                     SQLSTR = SQLSTR & ",J304005 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W対象者推計数.Trim & "'")) & "'"
                 Else
@@ -180,9 +180,9 @@ Partial Public Class FPDCLASSjH30
                 SQLSTR = SQLSTR & ",J304405 = " & Val(JISYFDW2(28, IntI)) / 100000
                 SQLSTR = SQLSTR & ",J304505 = " & Val(JISYFDW2(29, IntI))
                 SQLSTR = SQLSTR & ",J300106 = '" & SqlEsc(JISYFDW2(30, IntI)) & "'"
-                SQLSTR = SQLSTR & ",J300206 = '" & SqlEsc(If(W集計人数.Trim <> "", W集計人数.Substring(0, 2), "")) & "'"
-                SQLSTR = SQLSTR & ",J300306 = '" & SqlEsc(If(W集計人数.Trim <> "", W集計人数.Substring(2, 2), "")) & "'"
-                SQLSTR = SQLSTR & ",J300406 = '" & SqlEsc(If(W集計人数.Trim <> "", W集計人数.Substring(4, 2), "")) & "'"
+                SQLSTR = SQLSTR & ",J300206 = '" & SqlEsc(If(W集計人数.Trim <> "", Mid(W集計人数, 1, 2), "")) & "'"
+                SQLSTR = SQLSTR & ",J300306 = '" & SqlEsc(If(W集計人数.Trim <> "", Mid(W集計人数, 3, 2), "")) & "'"
+                SQLSTR = SQLSTR & ",J300406 = '" & SqlEsc(If(W集計人数.Trim <> "", Mid(W集計人数, 5, 2), "")) & "'"
                 If w年度文字.Trim <> "" And W集計人数.Trim <> "" Then
                     SQLSTR = SQLSTR & ",J304006 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W集計人数.Trim & "'")) & "'"
                 Else
@@ -192,9 +192,9 @@ Partial Public Class FPDCLASSjH30
                 SQLSTR = SQLSTR & ",J304406 = " & Val(JISYFDW2(32, IntI)) / 100000
                 SQLSTR = SQLSTR & ",J304506 = " & Val(JISYFDW2(33, IntI))
                 SQLSTR = SQLSTR & ",J300107 = '" & SqlEsc(JISYFDW2(34, IntI)) & "'"
-                SQLSTR = SQLSTR & ",J300207 = '" & SqlEsc(If(W推計利用人数.Trim <> "", W推計利用人数.Substring(0, 2), "")) & "'"
-                SQLSTR = SQLSTR & ",J300307 = '" & SqlEsc(If(W推計利用人数.Trim <> "", W推計利用人数.Substring(2, 2), "")) & "'"
-                SQLSTR = SQLSTR & ",J300407 = '" & SqlEsc(If(W推計利用人数.Trim <> "", W推計利用人数.Substring(4, 2), "")) & "'"
+                SQLSTR = SQLSTR & ",J300207 = '" & SqlEsc(If(W推計利用人数.Trim <> "", Mid(W推計利用人数, 1, 2), "")) & "'"
+                SQLSTR = SQLSTR & ",J300307 = '" & SqlEsc(If(W推計利用人数.Trim <> "", Mid(W推計利用人数, 3, 2), "")) & "'"
+                SQLSTR = SQLSTR & ",J300407 = '" & SqlEsc(If(W推計利用人数.Trim <> "", Mid(W推計利用人数, 5, 2), "")) & "'"
                 If w年度文字.Trim <> "" And W推計利用人数.Trim <> "" Then
                     SQLSTR = SQLSTR & ",J304007 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W推計利用人数.Trim & "'")) & "'"
                 Else
@@ -204,9 +204,9 @@ Partial Public Class FPDCLASSjH30
                 SQLSTR = SQLSTR & ",J304407 = " & Val(JISYFDW2(36, IntI)) / 100000
                 SQLSTR = SQLSTR & ",J304507 = " & Val(JISYFDW2(37, IntI))
                 SQLSTR = SQLSTR & ",J300108 = '" & SqlEsc(JISYFDW2(38, IntI)) & "'"
-                SQLSTR = SQLSTR & ",J300208 = '" & SqlEsc(If(W集計利用人数.Trim <> "", W集計利用人数.Substring(0, 2), "")) & "'"
-                SQLSTR = SQLSTR & ",J300308 = '" & SqlEsc(If(W集計利用人数.Trim <> "", W集計利用人数.Substring(2, 2), "")) & "'"
-                SQLSTR = SQLSTR & ",J300408 = '" & SqlEsc(If(W集計利用人数.Trim <> "", W集計利用人数.Substring(4, 2), "")) & "'"
+                SQLSTR = SQLSTR & ",J300208 = '" & SqlEsc(If(W集計利用人数.Trim <> "", Mid(W集計利用人数, 1, 2), "")) & "'"
+                SQLSTR = SQLSTR & ",J300308 = '" & SqlEsc(If(W集計利用人数.Trim <> "", Mid(W集計利用人数, 3, 2), "")) & "'"
+                SQLSTR = SQLSTR & ",J300408 = '" & SqlEsc(If(W集計利用人数.Trim <> "", Mid(W集計利用人数, 5, 2), "")) & "'"
                 If w年度文字.Trim <> "" And W集計利用人数.Trim <> "" Then
                     SQLSTR = SQLSTR & ",J304008 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W集計利用人数.Trim & "'")) & "'"
                 Else
@@ -216,9 +216,9 @@ Partial Public Class FPDCLASSjH30
                 SQLSTR = SQLSTR & ",J304408 = " & Val(JISYFDW2(40, IntI)) / 100000
                 SQLSTR = SQLSTR & ",J304508 = " & Val(JISYFDW2(41, IntI))
                 SQLSTR = SQLSTR & ",J300109 = '" & SqlEsc(JISYFDW2(42, IntI)) & "'"
-                SQLSTR = SQLSTR & ",J300209 = '" & SqlEsc(If(W集計実人数.Trim <> "", W集計実人数.Substring(0, 2), "")) & "'"
-                SQLSTR = SQLSTR & ",J300309 = '" & SqlEsc(If(W集計実人数.Trim <> "", W集計実人数.Substring(2, 2), "")) & "'"
-                SQLSTR = SQLSTR & ",J300409 = '" & SqlEsc(If(W集計実人数.Trim <> "", W集計実人数.Substring(4, 2), "")) & "'"
+                SQLSTR = SQLSTR & ",J300209 = '" & SqlEsc(If(W集計実人数.Trim <> "", Mid(W集計実人数, 1, 2), "")) & "'"
+                SQLSTR = SQLSTR & ",J300309 = '" & SqlEsc(If(W集計実人数.Trim <> "", Mid(W集計実人数, 3, 2), "")) & "'"
+                SQLSTR = SQLSTR & ",J300409 = '" & SqlEsc(If(W集計実人数.Trim <> "", Mid(W集計実人数, 5, 2), "")) & "'"
                 If w年度文字.Trim <> "" And W集計実人数.Trim <> "" Then
                     SQLSTR = SQLSTR & ",J304009 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W集計実人数.Trim & "'")) & "'"
                 Else
@@ -239,9 +239,9 @@ Partial Public Class FPDCLASSjH30
                 SQLSTR = SQLSTR & ",J4021 = " & Val(W地域支援事業名1(0))
                 SQLSTR = SQLSTR & ",J4031 = " & Val(W地域支援事業名1(1))
                 SQLSTR = SQLSTR & ",J400101 = '" & SqlEsc(W地域支援事業名1(2)) & "'"
-                SQLSTR = SQLSTR & ",J400201 = '" & SqlEsc(If(W要支援者1.Trim <> "", W要支援者1.Substring(0, 2), "")) & "'"
-                SQLSTR = SQLSTR & ",J400301 = '" & SqlEsc(If(W要支援者1.Trim <> "", W要支援者1.Substring(2, 2), "")) & "'"
-                SQLSTR = SQLSTR & ",J400401 = '" & SqlEsc(If(W要支援者1.Trim <> "", W要支援者1.Substring(4, 2), "")) & "'"
+                SQLSTR = SQLSTR & ",J400201 = '" & SqlEsc(If(W要支援者1.Trim <> "", Mid(W要支援者1, 1, 2), "")) & "'"
+                SQLSTR = SQLSTR & ",J400301 = '" & SqlEsc(If(W要支援者1.Trim <> "", Mid(W要支援者1, 3, 2), "")) & "'"
+                SQLSTR = SQLSTR & ",J400401 = '" & SqlEsc(If(W要支援者1.Trim <> "", Mid(W要支援者1, 5, 2), "")) & "'"
                 If w年度文字.Trim <> "" And W要支援者1.Trim <> "" Then
                     SQLSTR = SQLSTR & ",J404001 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W要支援者1.Trim & "'")) & "'"
                 Else
@@ -251,9 +251,9 @@ Partial Public Class FPDCLASSjH30
                 SQLSTR = SQLSTR & ",J404401 = " & Val(W地域支援事業名1(4)) / 100000
                 SQLSTR = SQLSTR & ",J404501 = " & Val(W地域支援事業名1(5))
                 SQLSTR = SQLSTR & ",J400102 = '" & SqlEsc(W地域支援事業名1(6)) & "'"
-                SQLSTR = SQLSTR & ",J400202 = '" & SqlEsc(If(W事業対象者1.Trim <> "", W事業対象者1.Substring(0, 2), "")) & "'"
-                SQLSTR = SQLSTR & ",J400302 = '" & SqlEsc(If(W事業対象者1.Trim <> "", W事業対象者1.Substring(2, 2), "")) & "'"
-                SQLSTR = SQLSTR & ",J400402 = '" & SqlEsc(If(W事業対象者1.Trim <> "", W事業対象者1.Substring(4, 2), "")) & "'"
+                SQLSTR = SQLSTR & ",J400202 = '" & SqlEsc(If(W事業対象者1.Trim <> "", Mid(W事業対象者1, 1, 2), "")) & "'"
+                SQLSTR = SQLSTR & ",J400302 = '" & SqlEsc(If(W事業対象者1.Trim <> "", Mid(W事業対象者1, 3, 2), "")) & "'"
+                SQLSTR = SQLSTR & ",J400402 = '" & SqlEsc(If(W事業対象者1.Trim <> "", Mid(W事業対象者1, 5, 2), "")) & "'"
                 If w年度文字.Trim <> "" And W事業対象者1.Trim <> "" Then
                     SQLSTR = SQLSTR & ",J404002 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W事業対象者1.Trim & "'")) & "'"
                 Else
@@ -263,9 +263,9 @@ Partial Public Class FPDCLASSjH30
                 SQLSTR = SQLSTR & ",J404402 = " & Val(W地域支援事業名1(8)) / 100000
                 SQLSTR = SQLSTR & ",J404502 = " & Val(W地域支援事業名1(9))
                 SQLSTR = SQLSTR & ",J400103 = '" & SqlEsc(W地域支援事業名1(10)) & "'"
-                SQLSTR = SQLSTR & ",J400203 = '" & SqlEsc(If(W一般高齢者1.Trim <> "", W一般高齢者1.Substring(0, 2), "")) & "'"
-                SQLSTR = SQLSTR & ",J400303 = '" & SqlEsc(If(W一般高齢者1.Trim <> "", W一般高齢者1.Substring(2, 2), "")) & "'"
-                SQLSTR = SQLSTR & ",J400403 = '" & SqlEsc(If(W一般高齢者1.Trim <> "", W一般高齢者1.Substring(4, 2), "")) & "'"
+                SQLSTR = SQLSTR & ",J400203 = '" & SqlEsc(If(W一般高齢者1.Trim <> "", Mid(W一般高齢者1, 1, 2), "")) & "'"
+                SQLSTR = SQLSTR & ",J400303 = '" & SqlEsc(If(W一般高齢者1.Trim <> "", Mid(W一般高齢者1, 3, 2), "")) & "'"
+                SQLSTR = SQLSTR & ",J400403 = '" & SqlEsc(If(W一般高齢者1.Trim <> "", Mid(W一般高齢者1, 5, 2), "")) & "'"
                 If w年度文字.Trim <> "" And W一般高齢者1.Trim <> "" Then
                     SQLSTR = SQLSTR & ",J404003 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W一般高齢者1.Trim & "'")) & "'"
                 Else
@@ -275,9 +275,9 @@ Partial Public Class FPDCLASSjH30
                 SQLSTR = SQLSTR & ",J404403 = " & Val(W地域支援事業名1(12)) / 100000
                 SQLSTR = SQLSTR & ",J404503 = " & Val(W地域支援事業名1(13))
                 SQLSTR = SQLSTR & ",J400104 = '" & SqlEsc(W地域支援事業名1(14)) & "'"
-                SQLSTR = SQLSTR & ",J400204 = '" & SqlEsc(If(W対象者推計数1.Trim <> "", W対象者推計数1.Substring(0, 2), "")) & "'"
-                SQLSTR = SQLSTR & ",J400304 = '" & SqlEsc(If(W対象者推計数1.Trim <> "", W対象者推計数1.Substring(2, 2), "")) & "'"
-                SQLSTR = SQLSTR & ",J400404 = '" & SqlEsc(If(W対象者推計数1.Trim <> "", W対象者推計数1.Substring(4, 2), "")) & "'"
+                SQLSTR = SQLSTR & ",J400204 = '" & SqlEsc(If(W対象者推計数1.Trim <> "", Mid(W対象者推計数1, 1, 2), "")) & "'"
+                SQLSTR = SQLSTR & ",J400304 = '" & SqlEsc(If(W対象者推計数1.Trim <> "", Mid(W対象者推計数1, 3, 2), "")) & "'"
+                SQLSTR = SQLSTR & ",J400404 = '" & SqlEsc(If(W対象者推計数1.Trim <> "", Mid(W対象者推計数1, 5, 2), "")) & "'"
                 If w年度文字.Trim <> "" And W対象者推計数1.Trim <> "" Then
                     SQLSTR = SQLSTR & ",J404004 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W対象者推計数1.Trim & "'")) & "'"
                 Else
@@ -287,9 +287,9 @@ Partial Public Class FPDCLASSjH30
                 SQLSTR = SQLSTR & ",J404404 = " & Val(W地域支援事業名1(16)) / 100000
                 SQLSTR = SQLSTR & ",J404504 = " & Val(W地域支援事業名1(17))
                 SQLSTR = SQLSTR & ",J400105 = '" & SqlEsc(W地域支援事業名1(18)) & "'"
-                SQLSTR = SQLSTR & ",J400205 = '" & SqlEsc(If(W集計人数1.Trim <> "", W集計人数1.Substring(0, 2), "")) & "'"
-                SQLSTR = SQLSTR & ",J400305 = '" & SqlEsc(If(W集計人数1.Trim <> "", W集計人数1.Substring(2, 2), "")) & "'"
-                SQLSTR = SQLSTR & ",J400405 = '" & SqlEsc(If(W集計人数1.Trim <> "", W集計人数1.Substring(4, 2), "")) & "'"
+                SQLSTR = SQLSTR & ",J400205 = '" & SqlEsc(If(W集計人数1.Trim <> "", Mid(W集計人数1, 1, 2), "")) & "'"
+                SQLSTR = SQLSTR & ",J400305 = '" & SqlEsc(If(W集計人数1.Trim <> "", Mid(W集計人数1, 3, 2), "")) & "'"
+                SQLSTR = SQLSTR & ",J400405 = '" & SqlEsc(If(W集計人数1.Trim <> "", Mid(W集計人数1, 5, 2), "")) & "'"
                 If w年度文字.Trim <> "" And W集計人数1.Trim <> "" Then
                     SQLSTR = SQLSTR & ",J404005 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W集計人数1.Trim & "'")) & "'"
                 Else
@@ -299,9 +299,9 @@ Partial Public Class FPDCLASSjH30
                 SQLSTR = SQLSTR & ",J404405 = " & Val(W地域支援事業名1(20)) / 100000
                 SQLSTR = SQLSTR & ",J404505 = " & Val(W地域支援事業名1(21))
                 SQLSTR = SQLSTR & ",J400106 = '" & SqlEsc(W地域支援事業名1(22)) & "'"
-                SQLSTR = SQLSTR & ",J400206 = '" & SqlEsc(If(W推計利用人数1.Trim <> "", W推計利用人数1.Substring(0, 2), "")) & "'"
-                SQLSTR = SQLSTR & ",J400306 = '" & SqlEsc(If(W推計利用人数1.Trim <> "", W推計利用人数1.Substring(2, 2), "")) & "'"
-                SQLSTR = SQLSTR & ",J400406 = '" & SqlEsc(If(W推計利用人数1.Trim <> "", W推計利用人数1.Substring(4, 2), "")) & "'"
+                SQLSTR = SQLSTR & ",J400206 = '" & SqlEsc(If(W推計利用人数1.Trim <> "", Mid(W推計利用人数1, 1, 2), "")) & "'"
+                SQLSTR = SQLSTR & ",J400306 = '" & SqlEsc(If(W推計利用人数1.Trim <> "", Mid(W推計利用人数1, 3, 2), "")) & "'"
+                SQLSTR = SQLSTR & ",J400406 = '" & SqlEsc(If(W推計利用人数1.Trim <> "", Mid(W推計利用人数1, 5, 2), "")) & "'"
                 If w年度文字.Trim <> "" And W推計利用人数1.Trim <> "" Then
                     SQLSTR = SQLSTR & ",J404006 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W推計利用人数1.Trim & "'")) & "'"
                 Else
@@ -311,9 +311,9 @@ Partial Public Class FPDCLASSjH30
                 SQLSTR = SQLSTR & ",J404406 = " & Val(W地域支援事業名1(24)) / 100000
                 SQLSTR = SQLSTR & ",J404506 = " & Val(W地域支援事業名1(25))
                 SQLSTR = SQLSTR & ",J400107 = '" & SqlEsc(W地域支援事業名1(26)) & "'"
-                SQLSTR = SQLSTR & ",J400207 = '" & SqlEsc(If(W集計利用人数1.Trim <> "", W集計利用人数1.Substring(0, 2), "")) & "'"
-                SQLSTR = SQLSTR & ",J400307 = '" & SqlEsc(If(W集計利用人数1.Trim <> "", W集計利用人数1.Substring(2, 2), "")) & "'"
-                SQLSTR = SQLSTR & ",J400407 = '" & SqlEsc(If(W集計利用人数1.Trim <> "", W集計利用人数1.Substring(4, 2), "")) & "'"
+                SQLSTR = SQLSTR & ",J400207 = '" & SqlEsc(If(W集計利用人数1.Trim <> "", Mid(W集計利用人数1, 1, 2), "")) & "'"
+                SQLSTR = SQLSTR & ",J400307 = '" & SqlEsc(If(W集計利用人数1.Trim <> "", Mid(W集計利用人数1, 3, 2), "")) & "'"
+                SQLSTR = SQLSTR & ",J400407 = '" & SqlEsc(If(W集計利用人数1.Trim <> "", Mid(W集計利用人数1, 5, 2), "")) & "'"
                 If w年度文字.Trim <> "" And W集計利用人数1.Trim <> "" Then
                     SQLSTR = SQLSTR & ",J404007 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W集計利用人数1.Trim & "'")) & "'"
                 Else
@@ -323,9 +323,9 @@ Partial Public Class FPDCLASSjH30
                 SQLSTR = SQLSTR & ",J404407 = " & Val(W地域支援事業名1(28)) / 100000
                 SQLSTR = SQLSTR & ",J404507 = " & Val(W地域支援事業名1(29))
                 SQLSTR = SQLSTR & ",J400108 = '" & SqlEsc(W地域支援事業名1(30)) & "'"
-                SQLSTR = SQLSTR & ",J400208 = '" & SqlEsc(If(W集計実人数1.Trim <> "", W集計実人数1.Substring(0, 2), "")) & "'"
-                SQLSTR = SQLSTR & ",J400308 = '" & SqlEsc(If(W集計実人数1.Trim <> "", W集計実人数1.Substring(2, 2), "")) & "'"
-                SQLSTR = SQLSTR & ",J400408 = '" & SqlEsc(If(W集計実人数1.Trim <> "", W集計実人数1.Substring(4, 2), "")) & "'"
+                SQLSTR = SQLSTR & ",J400208 = '" & SqlEsc(If(W集計実人数1.Trim <> "", Mid(W集計実人数1, 1, 2), "")) & "'"
+                SQLSTR = SQLSTR & ",J400308 = '" & SqlEsc(If(W集計実人数1.Trim <> "", Mid(W集計実人数1, 3, 2), "")) & "'"
+                SQLSTR = SQLSTR & ",J400408 = '" & SqlEsc(If(W集計実人数1.Trim <> "", Mid(W集計実人数1, 5, 2), "")) & "'"
                 If w年度文字.Trim <> "" And W集計実人数1.Trim <> "" Then
                     SQLSTR = SQLSTR & ",J404008 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W集計実人数1.Trim & "'")) & "'"
                 Else
@@ -335,9 +335,9 @@ Partial Public Class FPDCLASSjH30
                 SQLSTR = SQLSTR & ",J404408 = " & Val(W地域支援事業名1(32)) / 100000
                 SQLSTR = SQLSTR & ",J404508 = " & Val(W地域支援事業名1(33))
                 SQLSTR = SQLSTR & ",J400109 = '" & SqlEsc(W地域支援事業名1(34)) & "'"
-                SQLSTR = SQLSTR & ",J400209 = '" & SqlEsc(If(W地域支援事業名2.Trim <> "", W地域支援事業名2.Substring(0, 2), "")) & "'"
-                SQLSTR = SQLSTR & ",J400309 = '" & SqlEsc(If(W地域支援事業名2.Trim <> "", W地域支援事業名2.Substring(2, 2), "")) & "'"
-                SQLSTR = SQLSTR & ",J400409 = '" & SqlEsc(If(W地域支援事業名2.Trim <> "", W地域支援事業名2.Substring(4, 2), "")) & "'"
+                SQLSTR = SQLSTR & ",J400209 = '" & SqlEsc(If(W地域支援事業名2.Trim <> "", Mid(W地域支援事業名2, 1, 2), "")) & "'"
+                SQLSTR = SQLSTR & ",J400309 = '" & SqlEsc(If(W地域支援事業名2.Trim <> "", Mid(W地域支援事業名2, 3, 2), "")) & "'"
+                SQLSTR = SQLSTR & ",J400409 = '" & SqlEsc(If(W地域支援事業名2.Trim <> "", Mid(W地域支援事業名2, 5, 2), "")) & "'"
                 If w年度文字.Trim <> "" And W地域支援事業名2.Trim <> "" Then
                     SQLSTR = SQLSTR & ",J404009 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W地域支援事業名2.Trim & "'")) & "'"
                 Else
@@ -561,9 +561,9 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR = SQLSTR & "," & Val(JISYFDW2(8, IntI))
                     SQLSTR = SQLSTR & "," & Val(JISYFDW2(9, IntI))
                     SQLSTR = SQLSTR & ", '" & SqlEsc(JISYFDW2(10, IntI)) & "'"
-                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W地域支援事業名.Trim <> "", W地域支援事業名.Substring(0, 2), "")) & "'"
-                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W地域支援事業名.Trim <> "", W地域支援事業名.Substring(2, 2), "")) & "'"
-                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W地域支援事業名.Trim <> "", W地域支援事業名.Substring(4, 2), "")) & "'"
+                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W地域支援事業名.Trim <> "", Mid(W地域支援事業名, 1, 2), "")) & "'"
+                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W地域支援事業名.Trim <> "", Mid(W地域支援事業名, 3, 2), "")) & "'"
+                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W地域支援事業名.Trim <> "", Mid(W地域支援事業名, 5, 2), "")) & "'"
                     If w年度文字.Trim <> "" And W地域支援事業名.Trim <> "" Then
                         SQLSTR = SQLSTR & ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W地域支援事業名.Trim & "'")) & "'"
                     Else
@@ -573,9 +573,9 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR = SQLSTR & "," & Val(JISYFDW2(12, IntI)) / 100000
                     SQLSTR = SQLSTR & "," & Val(JISYFDW2(13, IntI))
                     SQLSTR = SQLSTR & ", '" & SqlEsc(JISYFDW2(14, IntI)) & "'"
-                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W要支援者.Trim <> "", W要支援者.Substring(0, 2), "")) & "'"
-                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W要支援者.Trim <> "", W要支援者.Substring(2, 2), "")) & "'"
-                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W要支援者.Trim <> "", W要支援者.Substring(4, 2), "")) & "'"
+                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W要支援者.Trim <> "", Mid(W要支援者, 1, 2), "")) & "'"
+                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W要支援者.Trim <> "", Mid(W要支援者, 3, 2), "")) & "'"
+                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W要支援者.Trim <> "", Mid(W要支援者, 5, 2), "")) & "'"
                     If w年度文字.Trim <> "" And W要支援者.Trim <> "" Then
                         SQLSTR = SQLSTR & ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W要支援者.Trim & "'")) & "'"
                     Else
@@ -585,9 +585,9 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR = SQLSTR & "," & Val(JISYFDW2(16, IntI)) / 100000
                     SQLSTR = SQLSTR & "," & Val(JISYFDW2(17, IntI))
                     SQLSTR = SQLSTR & ", '" & SqlEsc(JISYFDW2(18, IntI)) & "'"
-                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W事業対象者.Trim <> "", W事業対象者.Substring(0, 2), "")) & "'"
-                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W事業対象者.Trim <> "", W事業対象者.Substring(2, 2), "")) & "'"
-                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W事業対象者.Trim <> "", W事業対象者.Substring(4, 2), "")) & "'"
+                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W事業対象者.Trim <> "", Mid(W事業対象者, 1, 2), "")) & "'"
+                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W事業対象者.Trim <> "", Mid(W事業対象者, 3, 2), "")) & "'"
+                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W事業対象者.Trim <> "", Mid(W事業対象者, 5, 2), "")) & "'"
                     If w年度文字.Trim <> "" And W事業対象者.Trim <> "" Then
                         SQLSTR = SQLSTR & ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W事業対象者.Trim & "'")) & "'"
                     Else
@@ -597,9 +597,9 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR = SQLSTR & "," & Val(JISYFDW2(20, IntI)) / 100000
                     SQLSTR = SQLSTR & "," & Val(JISYFDW2(21, IntI))
                     SQLSTR = SQLSTR & ", '" & SqlEsc(JISYFDW2(22, IntI)) & "'"
-                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W一般高齢者.Trim <> "", W一般高齢者.Substring(0, 2), "")) & "'"
-                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W一般高齢者.Trim <> "", W一般高齢者.Substring(2, 2), "")) & "'"
-                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W一般高齢者.Trim <> "", W一般高齢者.Substring(4, 2), "")) & "'"
+                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W一般高齢者.Trim <> "", Mid(W一般高齢者, 1, 2), "")) & "'"
+                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W一般高齢者.Trim <> "", Mid(W一般高齢者, 3, 2), "")) & "'"
+                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W一般高齢者.Trim <> "", Mid(W一般高齢者, 5, 2), "")) & "'"
                     If w年度文字.Trim <> "" And W一般高齢者.Trim <> "" Then
                         SQLSTR = SQLSTR & ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W一般高齢者.Trim & "'")) & "'"
                     Else
@@ -609,9 +609,9 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR = SQLSTR & "," & Val(JISYFDW2(24, IntI)) / 100000
                     SQLSTR = SQLSTR & "," & Val(JISYFDW2(25, IntI))
                     SQLSTR = SQLSTR & ", '" & SqlEsc(JISYFDW2(26, IntI)) & "'"
-                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W対象者推計数.Trim <> "", W対象者推計数.Substring(0, 2), "")) & "'"
-                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W対象者推計数.Trim <> "", W対象者推計数.Substring(2, 2), "")) & "'"
-                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W対象者推計数.Trim <> "", W対象者推計数.Substring(4, 2), "")) & "'"
+                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W対象者推計数.Trim <> "", Mid(W対象者推計数, 1, 2), "")) & "'"
+                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W対象者推計数.Trim <> "", Mid(W対象者推計数, 3, 2), "")) & "'"
+                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W対象者推計数.Trim <> "", Mid(W対象者推計数, 5, 2), "")) & "'"
                     If w年度文字.Trim <> "" And W対象者推計数.Trim <> "" Then
                         SQLSTR = SQLSTR & ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W対象者推計数.Trim & "'")) & "'"
                     Else
@@ -621,9 +621,9 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR = SQLSTR & "," & Val(JISYFDW2(28, IntI)) / 100000
                     SQLSTR = SQLSTR & "," & Val(JISYFDW2(29, IntI))
                     SQLSTR = SQLSTR & ", '" & SqlEsc(JISYFDW2(30, IntI)) & "'"
-                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W集計人数.Trim <> "", W集計人数.Substring(0, 2), "")) & "'"
-                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W集計人数.Trim <> "", W集計人数.Substring(2, 2), "")) & "'"
-                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W集計人数.Trim <> "", W集計人数.Substring(4, 2), "")) & "'"
+                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W集計人数.Trim <> "", Mid(W集計人数, 1, 2), "")) & "'"
+                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W集計人数.Trim <> "", Mid(W集計人数, 3, 2), "")) & "'"
+                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W集計人数.Trim <> "", Mid(W集計人数, 5, 2), "")) & "'"
                     If w年度文字.Trim <> "" And W集計人数.Trim <> "" Then
                         SQLSTR = SQLSTR & ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W集計人数.Trim & "'")) & "'"
                     Else
@@ -633,9 +633,9 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR = SQLSTR & "," & Val(JISYFDW2(32, IntI)) / 100000
                     SQLSTR = SQLSTR & "," & Val(JISYFDW2(33, IntI))
                     SQLSTR = SQLSTR & ", '" & SqlEsc(JISYFDW2(34, IntI)) & "'"
-                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W推計利用人数.Trim <> "", W推計利用人数.Substring(0, 2), "")) & "'"
-                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W推計利用人数.Trim <> "", W推計利用人数.Substring(2, 2), "")) & "'"
-                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W推計利用人数.Trim <> "", W推計利用人数.Substring(4, 2), "")) & "'"
+                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W推計利用人数.Trim <> "", Mid(W推計利用人数, 1, 2), "")) & "'"
+                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W推計利用人数.Trim <> "", Mid(W推計利用人数, 3, 2), "")) & "'"
+                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W推計利用人数.Trim <> "", Mid(W推計利用人数, 5, 2), "")) & "'"
                     If w年度文字.Trim <> "" And W推計利用人数.Trim <> "" Then
                         SQLSTR = SQLSTR & ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W推計利用人数.Trim & "'")) & "'"
                     Else
@@ -645,9 +645,9 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR = SQLSTR & "," & Val(JISYFDW2(36, IntI)) / 100000
                     SQLSTR = SQLSTR & "," & Val(JISYFDW2(37, IntI))
                     SQLSTR = SQLSTR & ", '" & SqlEsc(JISYFDW2(38, IntI)) & "'"
-                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W集計利用人数.Trim <> "", W集計利用人数.Substring(0, 2), "")) & "'"
-                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W集計利用人数.Trim <> "", W集計利用人数.Substring(2, 2), "")) & "'"
-                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W集計利用人数.Trim <> "", W集計利用人数.Substring(4, 2), "")) & "'"
+                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W集計利用人数.Trim <> "", Mid(W集計利用人数, 1, 2), "")) & "'"
+                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W集計利用人数.Trim <> "", Mid(W集計利用人数, 3, 2), "")) & "'"
+                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W集計利用人数.Trim <> "", Mid(W集計利用人数, 5, 2), "")) & "'"
                     If w年度文字.Trim <> "" And W集計利用人数.Trim <> "" Then
                         SQLSTR = SQLSTR & ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W集計利用人数.Trim & "'")) & "'"
                     Else
@@ -657,9 +657,9 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR = SQLSTR & "," & Val(JISYFDW2(40, IntI)) / 100000
                     SQLSTR = SQLSTR & "," & Val(JISYFDW2(41, IntI))
                     SQLSTR = SQLSTR & ", '" & SqlEsc(JISYFDW2(42, IntI)) & "'"
-                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W集計実人数.Trim <> "", W集計実人数.Substring(0, 2), "")) & "'"
-                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W集計実人数.Trim <> "", W集計実人数.Substring(2, 2), "")) & "'"
-                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W集計実人数.Trim <> "", W集計実人数.Substring(4, 2), "")) & "'"
+                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W集計実人数.Trim <> "", Mid(W集計実人数, 1, 2), "")) & "'"
+                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W集計実人数.Trim <> "", Mid(W集計実人数, 3, 2), "")) & "'"
+                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W集計実人数.Trim <> "", Mid(W集計実人数, 5, 2), "")) & "'"
                     If w年度文字.Trim <> "" And W集計実人数.Trim <> "" Then
                         SQLSTR = SQLSTR & ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W集計実人数.Trim & "'")) & "'"
                     Else
@@ -675,9 +675,9 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR = SQLSTR & "," & Val(W地域支援事業名1(0))
                     SQLSTR = SQLSTR & "," & Val(W地域支援事業名1(1))
                     SQLSTR = SQLSTR & ", '" & SqlEsc(W地域支援事業名1(2)) & "'"
-                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W要支援者1.Trim <> "", W要支援者1.Substring(0, 2), "")) & "'"
-                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W要支援者1.Trim <> "", W要支援者1.Substring(2, 2), "")) & "'"
-                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W要支援者1.Trim <> "", W要支援者1.Substring(4, 2), "")) & "'"
+                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W要支援者1.Trim <> "", Mid(W要支援者1, 1, 2), "")) & "'"
+                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W要支援者1.Trim <> "", Mid(W要支援者1, 3, 2), "")) & "'"
+                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W要支援者1.Trim <> "", Mid(W要支援者1, 5, 2), "")) & "'"
                     If w年度文字.Trim <> "" And W要支援者1.Trim <> "" Then
                         SQLSTR = SQLSTR & ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W要支援者1.Trim & "'")) & "'"
                     Else
@@ -687,9 +687,9 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR = SQLSTR & "," & Val(W地域支援事業名1(4)) / 100000
                     SQLSTR = SQLSTR & "," & Val(W地域支援事業名1(5))
                     SQLSTR = SQLSTR & ", '" & SqlEsc(W地域支援事業名1(6)) & "'"
-                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W事業対象者1.Trim <> "", W事業対象者1.Substring(0, 2), "")) & "'"
-                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W事業対象者1.Trim <> "", W事業対象者1.Substring(2, 2), "")) & "'"
-                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W事業対象者1.Trim <> "", W事業対象者1.Substring(4, 2), "")) & "'"
+                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W事業対象者1.Trim <> "", Mid(W事業対象者1, 1, 2), "")) & "'"
+                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W事業対象者1.Trim <> "", Mid(W事業対象者1, 3, 2), "")) & "'"
+                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W事業対象者1.Trim <> "", Mid(W事業対象者1, 5, 2), "")) & "'"
                     If w年度文字.Trim <> "" And W事業対象者1.Trim <> "" Then
                         SQLSTR = SQLSTR & ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W事業対象者1.Trim & "'")) & "'"
                     Else
@@ -699,9 +699,9 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR = SQLSTR & "," & Val(W地域支援事業名1(8)) / 100000
                     SQLSTR = SQLSTR & "," & Val(W地域支援事業名1(9))
                     SQLSTR = SQLSTR & ", '" & SqlEsc(W地域支援事業名1(10)) & "'"
-                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W一般高齢者1.Trim <> "", W一般高齢者1.Substring(0, 2), "")) & "'"
-                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W一般高齢者1.Trim <> "", W一般高齢者1.Substring(2, 2), "")) & "'"
-                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W一般高齢者1.Trim <> "", W一般高齢者1.Substring(4, 2), "")) & "'"
+                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W一般高齢者1.Trim <> "", Mid(W一般高齢者1, 1, 2), "")) & "'"
+                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W一般高齢者1.Trim <> "", Mid(W一般高齢者1, 3, 2), "")) & "'"
+                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W一般高齢者1.Trim <> "", Mid(W一般高齢者1, 5, 2), "")) & "'"
                     If w年度文字.Trim <> "" And W一般高齢者1.Trim <> "" Then
                         SQLSTR = SQLSTR & ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W一般高齢者1.Trim & "'")) & "'"
                     Else
@@ -711,9 +711,9 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR = SQLSTR & "," & Val(W地域支援事業名1(12)) / 100000
                     SQLSTR = SQLSTR & "," & Val(W地域支援事業名1(13))
                     SQLSTR = SQLSTR & ", '" & SqlEsc(W地域支援事業名1(14)) & "'"
-                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W対象者推計数1.Trim <> "", W対象者推計数1.Substring(0, 2), "")) & "'"
-                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W対象者推計数1.Trim <> "", W対象者推計数1.Substring(2, 2), "")) & "'"
-                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W対象者推計数1.Trim <> "", W対象者推計数1.Substring(4, 2), "")) & "'"
+                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W対象者推計数1.Trim <> "", Mid(W対象者推計数1, 1, 2), "")) & "'"
+                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W対象者推計数1.Trim <> "", Mid(W対象者推計数1, 3, 2), "")) & "'"
+                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W対象者推計数1.Trim <> "", Mid(W対象者推計数1, 5, 2), "")) & "'"
                     If w年度文字.Trim <> "" And W対象者推計数1.Trim <> "" Then
                         SQLSTR = SQLSTR & ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W対象者推計数1.Trim & "'")) & "'"
                     Else
@@ -723,9 +723,9 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR = SQLSTR & "," & Val(W地域支援事業名1(16)) / 100000
                     SQLSTR = SQLSTR & "," & Val(W地域支援事業名1(17))
                     SQLSTR = SQLSTR & ", '" & SqlEsc(W地域支援事業名1(18)) & "'"
-                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W集計人数1.Trim <> "", W集計人数1.Substring(0, 2), "")) & "'"
-                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W集計人数1.Trim <> "", W集計人数1.Substring(2, 2), "")) & "'"
-                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W集計人数1.Trim <> "", W集計人数1.Substring(4, 2), "")) & "'"
+                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W集計人数1.Trim <> "", Mid(W集計人数1, 1, 2), "")) & "'"
+                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W集計人数1.Trim <> "", Mid(W集計人数1, 3, 2), "")) & "'"
+                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W集計人数1.Trim <> "", Mid(W集計人数1, 5, 2), "")) & "'"
                     If w年度文字.Trim <> "" And W集計人数1.Trim <> "" Then
                         SQLSTR = SQLSTR & ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W集計人数1.Trim & "'")) & "'"
                     Else
@@ -735,9 +735,9 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR = SQLSTR & "," & Val(W地域支援事業名1(20)) / 100000
                     SQLSTR = SQLSTR & "," & Val(W地域支援事業名1(21))
                     SQLSTR = SQLSTR & ", '" & SqlEsc(W地域支援事業名1(22)) & "'"
-                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W推計利用人数1.Trim <> "", W推計利用人数1.Substring(0, 2), "")) & "'"
-                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W推計利用人数1.Trim <> "", W推計利用人数1.Substring(2, 2), "")) & "'"
-                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W推計利用人数1.Trim <> "", W推計利用人数1.Substring(4, 2), "")) & "'"
+                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W推計利用人数1.Trim <> "", Mid(W推計利用人数1, 1, 2), "")) & "'"
+                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W推計利用人数1.Trim <> "", Mid(W推計利用人数1, 3, 2), "")) & "'"
+                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W推計利用人数1.Trim <> "", Mid(W推計利用人数1, 5, 2), "")) & "'"
                     If w年度文字.Trim <> "" And W推計利用人数1.Trim <> "" Then
                         SQLSTR = SQLSTR & ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W推計利用人数1.Trim & "'")) & "'"
                     Else
@@ -747,9 +747,9 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR = SQLSTR & "," & Val(W地域支援事業名1(24)) / 100000
                     SQLSTR = SQLSTR & "," & Val(W地域支援事業名1(25))
                     SQLSTR = SQLSTR & ", '" & SqlEsc(W地域支援事業名1(26)) & "'"
-                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W集計利用人数1.Trim <> "", W集計利用人数1.Substring(0, 2), "")) & "'"
-                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W集計利用人数1.Trim <> "", W集計利用人数1.Substring(2, 2), "")) & "'"
-                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W集計利用人数1.Trim <> "", W集計利用人数1.Substring(4, 2), "")) & "'"
+                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W集計利用人数1.Trim <> "", Mid(W集計利用人数1, 1, 2), "")) & "'"
+                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W集計利用人数1.Trim <> "", Mid(W集計利用人数1, 3, 2), "")) & "'"
+                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W集計利用人数1.Trim <> "", Mid(W集計利用人数1, 5, 2), "")) & "'"
                     If w年度文字.Trim <> "" And W集計利用人数1.Trim <> "" Then
                         SQLSTR = SQLSTR & ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W集計利用人数1.Trim & "'")) & "'"
                     Else
@@ -759,9 +759,9 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR = SQLSTR & "," & Val(W地域支援事業名1(28)) / 100000
                     SQLSTR = SQLSTR & "," & Val(W地域支援事業名1(29))
                     SQLSTR = SQLSTR & ", '" & SqlEsc(W地域支援事業名1(30)) & "'"
-                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W集計実人数1.Trim <> "", W集計実人数1.Substring(0, 2), "")) & "'"
-                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W集計実人数1.Trim <> "", W集計実人数1.Substring(2, 2), "")) & "'"
-                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W集計実人数1.Trim <> "", W集計実人数1.Substring(4, 2), "")) & "'"
+                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W集計実人数1.Trim <> "", Mid(W集計実人数1, 1, 2), "")) & "'"
+                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W集計実人数1.Trim <> "", Mid(W集計実人数1, 3, 2), "")) & "'"
+                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W集計実人数1.Trim <> "", Mid(W集計実人数1, 5, 2), "")) & "'"
                     If w年度文字.Trim <> "" And W集計実人数1.Trim <> "" Then
                         SQLSTR = SQLSTR & ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W集計実人数1.Trim & "'")) & "'"
                     Else
@@ -771,9 +771,9 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR = SQLSTR & "," & Val(W地域支援事業名1(32)) / 100000
                     SQLSTR = SQLSTR & "," & Val(W地域支援事業名1(33))
                     SQLSTR = SQLSTR & ", '" & SqlEsc(W地域支援事業名1(34)) & "'"
-                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W地域支援事業名2.Trim <> "", W地域支援事業名2.Substring(0, 2), "")) & "'"
-                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W地域支援事業名2.Trim <> "", W地域支援事業名2.Substring(2, 2), "")) & "'"
-                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W地域支援事業名2.Trim <> "", W地域支援事業名2.Substring(4, 2), "")) & "'"
+                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W地域支援事業名2.Trim <> "", Mid(W地域支援事業名2, 1, 2), "")) & "'"
+                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W地域支援事業名2.Trim <> "", Mid(W地域支援事業名2, 3, 2), "")) & "'"
+                    SQLSTR = SQLSTR & ",'" & SqlEsc(If(W地域支援事業名2.Trim <> "", Mid(W地域支援事業名2, 5, 2), "")) & "'"
                     If w年度文字.Trim <> "" And W地域支援事業名2.Trim <> "" Then
                         SQLSTR = SQLSTR & ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W地域支援事業名2.Trim & "'")) & "'"
                     Else

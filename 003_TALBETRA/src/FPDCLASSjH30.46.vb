@@ -94,108 +94,108 @@ Partial Public Class FPDCLASSjH30
                         FIL_NO &= ",CHKKEY = '" & CHKkey & "'"
                         FIL_NO &= ",J3021 = " & Val(JISYFDW2(8, i))
                         FIL_NO &= ",J3031 = " & Val(JISYFDW2(9, i))
-                        FIL_NO &= ",J300101 = '" & JISYFDW2(10, i) & "'"
-                        FIL_NO &= ",J300201 = '" & If(WW_J300101.Trim <> "", WW_J300101.Substring(0, 2), "") & "'"
-                        FIL_NO &= ",J300301 = '" & If(WW_J300101.Trim <> "", WW_J300101.Substring(2, 2), "") & "'"
-                        FIL_NO &= ",J300401 = '" & If(WW_J300101.Trim <> "", WW_J300101.Substring(4, 2), "") & "'"
+                        FIL_NO &= ",J300101 = '" & Replace(JISYFDW2(10, i), "'", "''") & "'"
+                        FIL_NO &= ",J300201 = '" & If(WW_J300101.Trim <> "", Mid(WW_J300101, 1, 2).Replace("'", "''"), "") & "'"
+                        FIL_NO &= ",J300301 = '" & If(WW_J300101.Trim <> "", Mid(WW_J300101, 3, 2).Replace("'", "''"), "") & "'"
+                        FIL_NO &= ",J300401 = '" & If(WW_J300101.Trim <> "", Mid(WW_J300101, 5, 2).Replace("'", "''"), "") & "'"
                         If WW_NENDO.Trim <> "" And WW_J300101.Trim <> "" Then
-                            FIL_NO &= ",J304001 = '" & Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J300101.Trim & "'") & "'"
+                            FIL_NO &= ",J304001 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J300101.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             FIL_NO &= ",J304001 = ''"
                         End If
                         FIL_NO &= ",J304101 = " & Val(JISYFDW2(11, i))
                         FIL_NO &= ",J304401 = " & Val(JISYFDW2(12, i)) / 100000
                         FIL_NO &= ",J304501 = " & Val(JISYFDW2(13, i))
-                        FIL_NO &= ",J300102 = '" & JISYFDW2(14, i) & "'"
-                        FIL_NO &= ",J300202 = '" & If(WW_J300102.Trim <> "", WW_J300102.Substring(0, 2), "") & "'"
-                        FIL_NO &= ",J300302 = '" & If(WW_J300102.Trim <> "", WW_J300102.Substring(2, 2), "") & "'"
-                        FIL_NO &= ",J300402 = '" & If(WW_J300102.Trim <> "", WW_J300102.Substring(4, 2), "") & "'"
+                        FIL_NO &= ",J300102 = '" & Replace(JISYFDW2(14, i), "'", "''") & "'"
+                        FIL_NO &= ",J300202 = '" & If(WW_J300102.Trim <> "", Mid(WW_J300102, 1, 2).Replace("'", "''"), "") & "'"
+                        FIL_NO &= ",J300302 = '" & If(WW_J300102.Trim <> "", Mid(WW_J300102, 3, 2).Replace("'", "''"), "") & "'"
+                        FIL_NO &= ",J300402 = '" & If(WW_J300102.Trim <> "", Mid(WW_J300102, 5, 2).Replace("'", "''"), "") & "'"
                         If WW_NENDO.Trim <> "" And WW_J300102.Trim <> "" Then
-                            FIL_NO &= ",J304002 = '" & Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J300102.Trim & "'") & "'"
+                            FIL_NO &= ",J304002 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J300102.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             FIL_NO &= ",J304002 = ''"
                         End If
                         FIL_NO &= ",J304102 = " & Val(JISYFDW2(15, i))
                         FIL_NO &= ",J304402 = " & Val(JISYFDW2(16, i)) / 100000
                         FIL_NO &= ",J304502 = " & Val(JISYFDW2(17, i))
-                        FIL_NO &= ",J300103 = '" & JISYFDW2(18, i) & "'"
-                        FIL_NO &= ",J300203 = '" & If(WW_J300103.Trim <> "", WW_J300103.Substring(0, 2), "") & "'"
-                        FIL_NO &= ",J300303 = '" & If(WW_J300103.Trim <> "", WW_J300103.Substring(2, 2), "") & "'"
-                        FIL_NO &= ",J300403 = '" & If(WW_J300103.Trim <> "", WW_J300103.Substring(4, 2), "") & "'"
+                        FIL_NO &= ",J300103 = '" & Replace(JISYFDW2(18, i), "'", "''") & "'"
+                        FIL_NO &= ",J300203 = '" & If(WW_J300103.Trim <> "", Mid(WW_J300103, 1, 2).Replace("'", "''"), "") & "'"
+                        FIL_NO &= ",J300303 = '" & If(WW_J300103.Trim <> "", Mid(WW_J300103, 3, 2).Replace("'", "''"), "") & "'"
+                        FIL_NO &= ",J300403 = '" & If(WW_J300103.Trim <> "", Mid(WW_J300103, 5, 2).Replace("'", "''"), "") & "'"
                         If WW_NENDO.Trim <> "" And WW_J300103.Trim <> "" Then
-                            FIL_NO &= ",J304003 = '" & Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J300103.Trim & "'") & "'"
+                            FIL_NO &= ",J304003 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J300103.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             FIL_NO &= ",J304003 = ''"
                         End If
                         FIL_NO &= ",J304103 = " & Val(JISYFDW2(19, i))
                         FIL_NO &= ",J304403 = " & Val(JISYFDW2(20, i)) / 100000
                         FIL_NO &= ",J304503 = " & Val(JISYFDW2(21, i))
-                        FIL_NO &= ",J300104 = '" & JISYFDW2(22, i) & "'"
-                        FIL_NO &= ",J300204 = '" & If(WW_J300104.Trim <> "", WW_J300104.Substring(0, 2), "") & "'"
-                        FIL_NO &= ",J300304 = '" & If(WW_J300104.Trim <> "", WW_J300104.Substring(2, 2), "") & "'"
-                        FIL_NO &= ",J300404 = '" & If(WW_J300104.Trim <> "", WW_J300104.Substring(4, 2), "") & "'"
+                        FIL_NO &= ",J300104 = '" & Replace(JISYFDW2(22, i), "'", "''") & "'"
+                        FIL_NO &= ",J300204 = '" & If(WW_J300104.Trim <> "", Mid(WW_J300104, 1, 2).Replace("'", "''"), "") & "'"
+                        FIL_NO &= ",J300304 = '" & If(WW_J300104.Trim <> "", Mid(WW_J300104, 3, 2).Replace("'", "''"), "") & "'"
+                        FIL_NO &= ",J300404 = '" & If(WW_J300104.Trim <> "", Mid(WW_J300104, 5, 2).Replace("'", "''"), "") & "'"
                         If WW_NENDO.Trim <> "" And WW_J300104.Trim <> "" Then
-                            FIL_NO &= ",J304004 = '" & Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J300104.Trim & "'") & "'"
+                            FIL_NO &= ",J304004 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J300104.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             FIL_NO &= ",J304004 = ''"
                         End If
                         FIL_NO &= ",J304104 = " & Val(JISYFDW2(23, i))
                         FIL_NO &= ",J304404 = " & Val(JISYFDW2(24, i)) / 100000
                         FIL_NO &= ",J304504 = " & Val(JISYFDW2(25, i))
-                        FIL_NO &= ",J300105 = '" & JISYFDW2(26, i) & "'"
-                        FIL_NO &= ",J300205 = '" & If(WW_J300105.Trim <> "", WW_J300105.Substring(0, 2), "") & "'"
-                        FIL_NO &= ",J300305 = '" & If(WW_J300105.Trim <> "", WW_J300105.Substring(2, 2), "") & "'"
-                        FIL_NO &= ",J300405 = '" & If(WW_J300105.Trim <> "", WW_J300105.Substring(4, 2), "") & "'"
+                        FIL_NO &= ",J300105 = '" & Replace(JISYFDW2(26, i), "'", "''") & "'"
+                        FIL_NO &= ",J300205 = '" & If(WW_J300105.Trim <> "", Mid(WW_J300105, 1, 2).Replace("'", "''"), "") & "'"
+                        FIL_NO &= ",J300305 = '" & If(WW_J300105.Trim <> "", Mid(WW_J300105, 3, 2).Replace("'", "''"), "") & "'"
+                        FIL_NO &= ",J300405 = '" & If(WW_J300105.Trim <> "", Mid(WW_J300105, 5, 2).Replace("'", "''"), "") & "'"
                         If WW_NENDO.Trim <> "" And WW_J300105.Trim <> "" Then
-                            FIL_NO &= ",J304005 = '" & Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J300105.Trim & "'") & "'"
+                            FIL_NO &= ",J304005 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J300105.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             FIL_NO &= ",J304005 = ''"
                         End If
                         FIL_NO &= ",J304105 = " & Val(JISYFDW2(27, i))
                         FIL_NO &= ",J304405 = " & Val(JISYFDW2(28, i)) / 100000
                         FIL_NO &= ",J304505 = " & Val(JISYFDW2(29, i))
-                        FIL_NO &= ",J300106 = '" & JISYFDW2(30, i) & "'"
-                        FIL_NO &= ",J300206 = '" & If(WW_J300106.Trim <> "", WW_J300106.Substring(0, 2), "") & "'"
-                        FIL_NO &= ",J300306 = '" & If(WW_J300106.Trim <> "", WW_J300106.Substring(2, 2), "") & "'"
-                        FIL_NO &= ",J300406 = '" & If(WW_J300106.Trim <> "", WW_J300106.Substring(4, 2), "") & "'"
+                        FIL_NO &= ",J300106 = '" & Replace(JISYFDW2(30, i), "'", "''") & "'"
+                        FIL_NO &= ",J300206 = '" & If(WW_J300106.Trim <> "", Mid(WW_J300106, 1, 2).Replace("'", "''"), "") & "'"
+                        FIL_NO &= ",J300306 = '" & If(WW_J300106.Trim <> "", Mid(WW_J300106, 3, 2).Replace("'", "''"), "") & "'"
+                        FIL_NO &= ",J300406 = '" & If(WW_J300106.Trim <> "", Mid(WW_J300106, 5, 2).Replace("'", "''"), "") & "'"
                         If WW_NENDO.Trim <> "" And WW_J300106.Trim <> "" Then
-                            FIL_NO &= ",J304006 = '" & Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J300106.Trim & "'") & "'"
+                            FIL_NO &= ",J304006 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J300106.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             FIL_NO &= ",J304006 = ''"
                         End If
                         FIL_NO &= ",J304106 = " & Val(JISYFDW2(31, i))
                         FIL_NO &= ",J304406 = " & Val(JISYFDW2(32, i)) / 100000
                         FIL_NO &= ",J304506 = " & Val(JISYFDW2(33, i))
-                        FIL_NO &= ",J300107 = '" & JISYFDW2(34, i) & "'"
-                        FIL_NO &= ",J300207 = '" & If(WW_J300107.Trim <> "", WW_J300107.Substring(0, 2), "") & "'"
-                        FIL_NO &= ",J300307 = '" & If(WW_J300107.Trim <> "", WW_J300107.Substring(2, 2), "") & "'"
-                        FIL_NO &= ",J300407 = '" & If(WW_J300107.Trim <> "", WW_J300107.Substring(4, 2), "") & "'"
+                        FIL_NO &= ",J300107 = '" & Replace(JISYFDW2(34, i), "'", "''") & "'"
+                        FIL_NO &= ",J300207 = '" & If(WW_J300107.Trim <> "", Mid(WW_J300107, 1, 2).Replace("'", "''"), "") & "'"
+                        FIL_NO &= ",J300307 = '" & If(WW_J300107.Trim <> "", Mid(WW_J300107, 3, 2).Replace("'", "''"), "") & "'"
+                        FIL_NO &= ",J300407 = '" & If(WW_J300107.Trim <> "", Mid(WW_J300107, 5, 2).Replace("'", "''"), "") & "'"
                         If WW_NENDO.Trim <> "" And WW_J300107.Trim <> "" Then
-                            FIL_NO &= ",J304007 = '" & Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J300107.Trim & "'") & "'"
+                            FIL_NO &= ",J304007 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J300107.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             FIL_NO &= ",J304007 = ''"
                         End If
                         FIL_NO &= ",J304107 = " & Val(JISYFDW2(35, i))
                         FIL_NO &= ",J304407 = " & Val(JISYFDW2(36, i)) / 100000
                         FIL_NO &= ",J304507 = " & Val(JISYFDW2(37, i))
-                        FIL_NO &= ",J300108 = '" & JISYFDW2(38, i) & "'"
-                        FIL_NO &= ",J300208 = '" & If(WW_J300108.Trim <> "", WW_J300108.Substring(0, 2), "") & "'"
-                        FIL_NO &= ",J300308 = '" & If(WW_J300108.Trim <> "", WW_J300108.Substring(2, 2), "") & "'"
-                        FIL_NO &= ",J300408 = '" & If(WW_J300108.Trim <> "", WW_J300108.Substring(4, 2), "") & "'"
+                        FIL_NO &= ",J300108 = '" & Replace(JISYFDW2(38, i), "'", "''") & "'"
+                        FIL_NO &= ",J300208 = '" & If(WW_J300108.Trim <> "", Mid(WW_J300108, 1, 2).Replace("'", "''"), "") & "'"
+                        FIL_NO &= ",J300308 = '" & If(WW_J300108.Trim <> "", Mid(WW_J300108, 3, 2).Replace("'", "''"), "") & "'"
+                        FIL_NO &= ",J300408 = '" & If(WW_J300108.Trim <> "", Mid(WW_J300108, 5, 2).Replace("'", "''"), "") & "'"
                         If WW_NENDO.Trim <> "" And WW_J300108.Trim <> "" Then
-                            FIL_NO &= ",J304008 = '" & Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J300108.Trim & "'") & "'"
+                            FIL_NO &= ",J304008 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J300108.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             FIL_NO &= ",J304008 = ''"
                         End If
                         FIL_NO &= ",J304108 = " & Val(JISYFDW2(39, i))
                         FIL_NO &= ",J304408 = " & Val(JISYFDW2(40, i)) / 100000
                         FIL_NO &= ",J304508 = " & Val(JISYFDW2(41, i))
-                        FIL_NO &= ",J300109 = '" & JISYFDW2(42, i) & "'"
-                        FIL_NO &= ",J300209 = '" & If(WW_J300109.Trim <> "", WW_J300109.Substring(0, 2), "") & "'"
-                        FIL_NO &= ",J300309 = '" & If(WW_J300109.Trim <> "", WW_J300109.Substring(2, 2), "") & "'"
-                        FIL_NO &= ",J300409 = '" & If(WW_J300109.Trim <> "", WW_J300109.Substring(4, 2), "") & "'"
+                        FIL_NO &= ",J300109 = '" & Replace(JISYFDW2(42, i), "'", "''") & "'"
+                        FIL_NO &= ",J300209 = '" & If(WW_J300109.Trim <> "", Mid(WW_J300109, 1, 2).Replace("'", "''"), "") & "'"
+                        FIL_NO &= ",J300309 = '" & If(WW_J300109.Trim <> "", Mid(WW_J300109, 3, 2).Replace("'", "''"), "") & "'"
+                        FIL_NO &= ",J300409 = '" & If(WW_J300109.Trim <> "", Mid(WW_J300109, 5, 2).Replace("'", "''"), "") & "'"
                         If WW_NENDO.Trim <> "" And WW_J300109.Trim <> "" Then
-                            FIL_NO &= ",J304009 = '" & Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J300109.Trim & "'") & "'"
+                            FIL_NO &= ",J304009 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J300109.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             FIL_NO &= ",J304009 = ''"
                         End If
@@ -209,108 +209,108 @@ Partial Public Class FPDCLASSjH30
 
                         FIL_NO &= ",J4021 = " & Val(WW_DATA04(0))
                         FIL_NO &= ",J4031 = " & Val(WW_DATA04(1))
-                        FIL_NO &= ",J400101 = '" & WW_DATA04(2) & "'"
-                        FIL_NO &= ",J400201 = '" & If(WW_J400101.Trim <> "", WW_J400101.Substring(0, 2), "") & "'"
-                        FIL_NO &= ",J400301 = '" & If(WW_J400101.Trim <> "", WW_J400101.Substring(2, 2), "") & "'"
-                        FIL_NO &= ",J400401 = '" & If(WW_J400101.Trim <> "", WW_J400101.Substring(4, 2), "") & "'"
+                        FIL_NO &= ",J400101 = '" & Replace(WW_DATA04(2), "'", "''") & "'"
+                        FIL_NO &= ",J400201 = '" & If(WW_J400101.Trim <> "", Mid(WW_J400101, 1, 2).Replace("'", "''"), "") & "'"
+                        FIL_NO &= ",J400301 = '" & If(WW_J400101.Trim <> "", Mid(WW_J400101, 3, 2).Replace("'", "''"), "") & "'"
+                        FIL_NO &= ",J400401 = '" & If(WW_J400101.Trim <> "", Mid(WW_J400101, 5, 2).Replace("'", "''"), "") & "'"
                         If WW_NENDO.Trim <> "" And WW_J400101.Trim <> "" Then
-                            FIL_NO &= ",J404001 = '" & Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J400101.Trim & "'") & "'"
+                            FIL_NO &= ",J404001 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J400101.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             FIL_NO &= ",J404001 = ''"
                         End If
                         FIL_NO &= ",J404101 = " & Val(WW_DATA04(3))
                         FIL_NO &= ",J404401 = " & Val(WW_DATA04(4)) / 100000
                         FIL_NO &= ",J404501 = " & Val(WW_DATA04(5))
-                        FIL_NO &= ",J400102 = '" & WW_DATA04(6) & "'"
-                        FIL_NO &= ",J400202 = '" & If(WW_J400102.Trim <> "", WW_J400102.Substring(0, 2), "") & "'"
-                        FIL_NO &= ",J400302 = '" & If(WW_J400102.Trim <> "", WW_J400102.Substring(2, 2), "") & "'"
-                        FIL_NO &= ",J400402 = '" & If(WW_J400102.Trim <> "", WW_J400102.Substring(4, 2), "") & "'"
+                        FIL_NO &= ",J400102 = '" & Replace(WW_DATA04(6), "'", "''") & "'"
+                        FIL_NO &= ",J400202 = '" & If(WW_J400102.Trim <> "", Mid(WW_J400102, 1, 2).Replace("'", "''"), "") & "'"
+                        FIL_NO &= ",J400302 = '" & If(WW_J400102.Trim <> "", Mid(WW_J400102, 3, 2).Replace("'", "''"), "") & "'"
+                        FIL_NO &= ",J400402 = '" & If(WW_J400102.Trim <> "", Mid(WW_J400102, 5, 2).Replace("'", "''"), "") & "'"
                         If WW_NENDO.Trim <> "" And WW_J400102.Trim <> "" Then
-                            FIL_NO &= ",J404002 = '" & Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J400102.Trim & "'") & "'"
+                            FIL_NO &= ",J404002 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J400102.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             FIL_NO &= ",J404002 = ''"
                         End If
                         FIL_NO &= ",J404102 = " & Val(WW_DATA04(7))
                         FIL_NO &= ",J404402 = " & Val(WW_DATA04(8)) / 100000
                         FIL_NO &= ",J404502 = " & Val(WW_DATA04(9))
-                        FIL_NO &= ",J400103 = '" & WW_DATA04(10) & "'"
-                        FIL_NO &= ",J400203 = '" & If(WW_J400103.Trim <> "", WW_J400103.Substring(0, 2), "") & "'"
-                        FIL_NO &= ",J400303 = '" & If(WW_J400103.Trim <> "", WW_J400103.Substring(2, 2), "") & "'"
-                        FIL_NO &= ",J400403 = '" & If(WW_J400103.Trim <> "", WW_J400103.Substring(4, 2), "") & "'"
+                        FIL_NO &= ",J400103 = '" & Replace(WW_DATA04(10), "'", "''") & "'"
+                        FIL_NO &= ",J400203 = '" & If(WW_J400103.Trim <> "", Mid(WW_J400103, 1, 2).Replace("'", "''"), "") & "'"
+                        FIL_NO &= ",J400303 = '" & If(WW_J400103.Trim <> "", Mid(WW_J400103, 3, 2).Replace("'", "''"), "") & "'"
+                        FIL_NO &= ",J400403 = '" & If(WW_J400103.Trim <> "", Mid(WW_J400103, 5, 2).Replace("'", "''"), "") & "'"
                         If WW_NENDO.Trim <> "" And WW_J400103.Trim <> "" Then
-                            FIL_NO &= ",J404003 = '" & Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J400103.Trim & "'") & "'"
+                            FIL_NO &= ",J404003 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J400103.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             FIL_NO &= ",J404003 = ''"
                         End If
                         FIL_NO &= ",J404103 = " & Val(WW_DATA04(11))
                         FIL_NO &= ",J404403 = " & Val(WW_DATA04(12)) / 100000
                         FIL_NO &= ",J404503 = " & Val(WW_DATA04(13))
-                        FIL_NO &= ",J400104 = '" & WW_DATA04(14) & "'"
-                        FIL_NO &= ",J400204 = '" & If(WW_J400104.Trim <> "", WW_J400104.Substring(0, 2), "") & "'"
-                        FIL_NO &= ",J400304 = '" & If(WW_J400104.Trim <> "", WW_J400104.Substring(2, 2), "") & "'"
-                        FIL_NO &= ",J400404 = '" & If(WW_J400104.Trim <> "", WW_J400104.Substring(4, 2), "") & "'"
+                        FIL_NO &= ",J400104 = '" & Replace(WW_DATA04(14), "'", "''") & "'"
+                        FIL_NO &= ",J400204 = '" & If(WW_J400104.Trim <> "", Mid(WW_J400104, 1, 2).Replace("'", "''"), "") & "'"
+                        FIL_NO &= ",J400304 = '" & If(WW_J400104.Trim <> "", Mid(WW_J400104, 3, 2).Replace("'", "''"), "") & "'"
+                        FIL_NO &= ",J400404 = '" & If(WW_J400104.Trim <> "", Mid(WW_J400104, 5, 2).Replace("'", "''"), "") & "'"
                         If WW_NENDO.Trim <> "" And WW_J400104.Trim <> "" Then
-                            FIL_NO &= ",J404004 = '" & Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J400104.Trim & "'") & "'"
+                            FIL_NO &= ",J404004 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J400104.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             FIL_NO &= ",J404004 = ''"
                         End If
                         FIL_NO &= ",J404104 = " & Val(WW_DATA04(15))
                         FIL_NO &= ",J404404 = " & Val(WW_DATA04(16)) / 100000
                         FIL_NO &= ",J404504 = " & Val(WW_DATA04(17))
-                        FIL_NO &= ",J400105 = '" & WW_DATA04(18) & "'"
-                        FIL_NO &= ",J400205 = '" & If(WW_J400105.Trim <> "", WW_J400105.Substring(0, 2), "") & "'"
-                        FIL_NO &= ",J400305 = '" & If(WW_J400105.Trim <> "", WW_J400105.Substring(2, 2), "") & "'"
-                        FIL_NO &= ",J400405 = '" & If(WW_J400105.Trim <> "", WW_J400105.Substring(4, 2), "") & "'"
+                        FIL_NO &= ",J400105 = '" & Replace(WW_DATA04(18), "'", "''") & "'"
+                        FIL_NO &= ",J400205 = '" & If(WW_J400105.Trim <> "", Mid(WW_J400105, 1, 2).Replace("'", "''"), "") & "'"
+                        FIL_NO &= ",J400305 = '" & If(WW_J400105.Trim <> "", Mid(WW_J400105, 3, 2).Replace("'", "''"), "") & "'"
+                        FIL_NO &= ",J400405 = '" & If(WW_J400105.Trim <> "", Mid(WW_J400105, 5, 2).Replace("'", "''"), "") & "'"
                         If WW_NENDO.Trim <> "" And WW_J400105.Trim <> "" Then
-                            FIL_NO &= ",J404005 = '" & Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J400105.Trim & "'") & "'"
+                            FIL_NO &= ",J404005 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J400105.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             FIL_NO &= ",J404005 = ''"
                         End If
                         FIL_NO &= ",J404105 = " & Val(WW_DATA04(19))
                         FIL_NO &= ",J404405 = " & Val(WW_DATA04(20)) / 100000
                         FIL_NO &= ",J404505 = " & Val(WW_DATA04(21))
-                        FIL_NO &= ",J400106 = '" & WW_DATA04(22) & "'"
-                        FIL_NO &= ",J400206 = '" & If(WW_J400106.Trim <> "", WW_J400106.Substring(0, 2), "") & "'"
-                        FIL_NO &= ",J400306 = '" & If(WW_J400106.Trim <> "", WW_J400106.Substring(2, 2), "") & "'"
-                        FIL_NO &= ",J400406 = '" & If(WW_J400106.Trim <> "", WW_J400106.Substring(4, 2), "") & "'"
+                        FIL_NO &= ",J400106 = '" & Replace(WW_DATA04(22), "'", "''") & "'"
+                        FIL_NO &= ",J400206 = '" & If(WW_J400106.Trim <> "", Mid(WW_J400106, 1, 2).Replace("'", "''"), "") & "'"
+                        FIL_NO &= ",J400306 = '" & If(WW_J400106.Trim <> "", Mid(WW_J400106, 3, 2).Replace("'", "''"), "") & "'"
+                        FIL_NO &= ",J400406 = '" & If(WW_J400106.Trim <> "", Mid(WW_J400106, 5, 2).Replace("'", "''"), "") & "'"
                         If WW_NENDO.Trim <> "" And WW_J400106.Trim <> "" Then
-                            FIL_NO &= ",J404006 = '" & Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J400106.Trim & "'") & "'"
+                            FIL_NO &= ",J404006 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J400106.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             FIL_NO &= ",J404006 = ''"
                         End If
                         FIL_NO &= ",J404106 = " & Val(WW_DATA04(23))
                         FIL_NO &= ",J404406 = " & Val(WW_DATA04(24)) / 100000
                         FIL_NO &= ",J404506 = " & Val(WW_DATA04(25))
-                        FIL_NO &= ",J400107 = '" & WW_DATA04(26) & "'"
-                        FIL_NO &= ",J400207 = '" & If(WW_J400107.Trim <> "", WW_J400107.Substring(0, 2), "") & "'"
-                        FIL_NO &= ",J400307 = '" & If(WW_J400107.Trim <> "", WW_J400107.Substring(2, 2), "") & "'"
-                        FIL_NO &= ",J400407 = '" & If(WW_J400107.Trim <> "", WW_J400107.Substring(4, 2), "") & "'"
+                        FIL_NO &= ",J400107 = '" & Replace(WW_DATA04(26), "'", "''") & "'"
+                        FIL_NO &= ",J400207 = '" & If(WW_J400107.Trim <> "", Mid(WW_J400107, 1, 2).Replace("'", "''"), "") & "'"
+                        FIL_NO &= ",J400307 = '" & If(WW_J400107.Trim <> "", Mid(WW_J400107, 3, 2).Replace("'", "''"), "") & "'"
+                        FIL_NO &= ",J400407 = '" & If(WW_J400107.Trim <> "", Mid(WW_J400107, 5, 2).Replace("'", "''"), "") & "'"
                         If WW_NENDO.Trim <> "" And WW_J400107.Trim <> "" Then
-                            FIL_NO &= ",J404007 = '" & Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J400107.Trim & "'") & "'"
+                            FIL_NO &= ",J404007 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J400107.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             FIL_NO &= ",J404007 = ''"
                         End If
                         FIL_NO &= ",J404107 = " & Val(WW_DATA04(27))
                         FIL_NO &= ",J404407 = " & Val(WW_DATA04(28)) / 100000
                         FIL_NO &= ",J404507 = " & Val(WW_DATA04(29))
-                        FIL_NO &= ",J400108 = '" & WW_DATA04(30) & "'"
-                        FIL_NO &= ",J400208 = '" & If(WW_J400108.Trim <> "", WW_J400108.Substring(0, 2), "") & "'"
-                        FIL_NO &= ",J400308 = '" & If(WW_J400108.Trim <> "", WW_J400108.Substring(2, 2), "") & "'"
-                        FIL_NO &= ",J400408 = '" & If(WW_J400108.Trim <> "", WW_J400108.Substring(4, 2), "") & "'"
+                        FIL_NO &= ",J400108 = '" & Replace(WW_DATA04(30), "'", "''") & "'"
+                        FIL_NO &= ",J400208 = '" & If(WW_J400108.Trim <> "", Mid(WW_J400108, 1, 2).Replace("'", "''"), "") & "'"
+                        FIL_NO &= ",J400308 = '" & If(WW_J400108.Trim <> "", Mid(WW_J400108, 3, 2).Replace("'", "''"), "") & "'"
+                        FIL_NO &= ",J400408 = '" & If(WW_J400108.Trim <> "", Mid(WW_J400108, 5, 2).Replace("'", "''"), "") & "'"
                         If WW_NENDO.Trim <> "" And WW_J400108.Trim <> "" Then
-                            FIL_NO &= ",J404008 = '" & Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J400108.Trim & "'") & "'"
+                            FIL_NO &= ",J404008 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J400108.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             FIL_NO &= ",J404008 = ''"
                         End If
                         FIL_NO &= ",J404108 = " & Val(WW_DATA04(31))
                         FIL_NO &= ",J404408 = " & Val(WW_DATA04(32)) / 100000
                         FIL_NO &= ",J404508 = " & Val(WW_DATA04(33))
-                        FIL_NO &= ",J400109 = '" & WW_DATA04(34) & "'"
-                        FIL_NO &= ",J400209 = '" & If(WW_J400109.Trim <> "", WW_J400109.Substring(0, 2), "") & "'"
-                        FIL_NO &= ",J400309 = '" & If(WW_J400109.Trim <> "", WW_J400109.Substring(2, 2), "") & "'"
-                        FIL_NO &= ",J400409 = '" & If(WW_J400109.Trim <> "", WW_J400109.Substring(4, 2), "") & "'"
+                        FIL_NO &= ",J400109 = '" & Replace(WW_DATA04(34), "'", "''") & "'"
+                        FIL_NO &= ",J400209 = '" & If(WW_J400109.Trim <> "", Mid(WW_J400109, 1, 2).Replace("'", "''"), "") & "'"
+                        FIL_NO &= ",J400309 = '" & If(WW_J400109.Trim <> "", Mid(WW_J400109, 3, 2).Replace("'", "''"), "") & "'"
+                        FIL_NO &= ",J400409 = '" & If(WW_J400109.Trim <> "", Mid(WW_J400109, 5, 2).Replace("'", "''"), "") & "'"
                         If WW_NENDO.Trim <> "" And WW_J400109.Trim <> "" Then
-                            FIL_NO &= ",J404009 = '" & Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J400109.Trim & "'") & "'"
+                            FIL_NO &= ",J404009 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J400109.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             FIL_NO &= ",J404009 = ''"
                         End If
@@ -521,108 +521,108 @@ Partial Public Class FPDCLASSjH30
                             FIL_NO &= ",'" & CHKkey & "'"
                             FIL_NO &= "," & Val(JISYFDW2(8, i))
                             FIL_NO &= "," & Val(JISYFDW2(9, i))
-                            FIL_NO &= ", '" & JISYFDW2(10, i) & "'"
-                            FIL_NO &= ",'" & If(WW_J300101.Trim <> "", WW_J300101.Substring(0, 2), "") & "'"
-                            FIL_NO &= ",'" & If(WW_J300101.Trim <> "", WW_J300101.Substring(2, 2), "") & "'"
-                            FIL_NO &= ",'" & If(WW_J300101.Trim <> "", WW_J300101.Substring(4, 2), "") & "'"
+                            FIL_NO &= ", '" & Replace(JISYFDW2(10, i), "'", "''") & "'"
+                            FIL_NO &= ",'" & If(WW_J300101.Trim <> "", Mid(WW_J300101, 1, 2).Replace("'", "''"), "") & "'"
+                            FIL_NO &= ",'" & If(WW_J300101.Trim <> "", Mid(WW_J300101, 3, 2).Replace("'", "''"), "") & "'"
+                            FIL_NO &= ",'" & If(WW_J300101.Trim <> "", Mid(WW_J300101, 5, 2).Replace("'", "''"), "") & "'"
                             If WW_NENDO.Trim <> "" And WW_J300101.Trim <> "" Then
-                                FIL_NO &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J300101.Trim & "'") & "'"
+                                FIL_NO &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J300101.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 FIL_NO &= ",''"
                             End If
                             FIL_NO &= "," & Val(JISYFDW2(11, i))
                             FIL_NO &= "," & Val(JISYFDW2(12, i)) / 100000
                             FIL_NO &= "," & Val(JISYFDW2(13, i))
-                            FIL_NO &= ", '" & JISYFDW2(14, i) & "'"
-                            FIL_NO &= ",'" & If(WW_J300102.Trim <> "", WW_J300102.Substring(0, 2), "") & "'"
-                            FIL_NO &= ",'" & If(WW_J300102.Trim <> "", WW_J300102.Substring(2, 2), "") & "'"
-                            FIL_NO &= ",'" & If(WW_J300102.Trim <> "", WW_J300102.Substring(4, 2), "") & "'"
+                            FIL_NO &= ", '" & Replace(JISYFDW2(14, i), "'", "''") & "'"
+                            FIL_NO &= ",'" & If(WW_J300102.Trim <> "", Mid(WW_J300102, 1, 2).Replace("'", "''"), "") & "'"
+                            FIL_NO &= ",'" & If(WW_J300102.Trim <> "", Mid(WW_J300102, 3, 2).Replace("'", "''"), "") & "'"
+                            FIL_NO &= ",'" & If(WW_J300102.Trim <> "", Mid(WW_J300102, 5, 2).Replace("'", "''"), "") & "'"
                             If WW_NENDO.Trim <> "" And WW_J300102.Trim <> "" Then
-                                FIL_NO &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J300102.Trim & "'") & "'"
+                                FIL_NO &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J300102.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 FIL_NO &= ",''"
                             End If
                             FIL_NO &= "," & Val(JISYFDW2(15, i))
                             FIL_NO &= "," & Val(JISYFDW2(16, i)) / 100000
                             FIL_NO &= "," & Val(JISYFDW2(17, i))
-                            FIL_NO &= ", '" & JISYFDW2(18, i) & "'"
-                            FIL_NO &= ",'" & If(WW_J300103.Trim <> "", WW_J300103.Substring(0, 2), "") & "'"
-                            FIL_NO &= ",'" & If(WW_J300103.Trim <> "", WW_J300103.Substring(2, 2), "") & "'"
-                            FIL_NO &= ",'" & If(WW_J300103.Trim <> "", WW_J300103.Substring(4, 2), "") & "'"
+                            FIL_NO &= ", '" & Replace(JISYFDW2(18, i), "'", "''") & "'"
+                            FIL_NO &= ",'" & If(WW_J300103.Trim <> "", Mid(WW_J300103, 1, 2).Replace("'", "''"), "") & "'"
+                            FIL_NO &= ",'" & If(WW_J300103.Trim <> "", Mid(WW_J300103, 3, 2).Replace("'", "''"), "") & "'"
+                            FIL_NO &= ",'" & If(WW_J300103.Trim <> "", Mid(WW_J300103, 5, 2).Replace("'", "''"), "") & "'"
                             If WW_NENDO.Trim <> "" And WW_J300103.Trim <> "" Then
-                                FIL_NO &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J300103.Trim & "'") & "'"
+                                FIL_NO &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J300103.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 FIL_NO &= ",''"
                             End If
                             FIL_NO &= "," & Val(JISYFDW2(19, i))
                             FIL_NO &= "," & Val(JISYFDW2(20, i)) / 100000
                             FIL_NO &= "," & Val(JISYFDW2(21, i))
-                            FIL_NO &= ", '" & JISYFDW2(22, i) & "'"
-                            FIL_NO &= ",'" & If(WW_J300104.Trim <> "", WW_J300104.Substring(0, 2), "") & "'"
-                            FIL_NO &= ",'" & If(WW_J300104.Trim <> "", WW_J300104.Substring(2, 2), "") & "'"
-                            FIL_NO &= ",'" & If(WW_J300104.Trim <> "", WW_J300104.Substring(4, 2), "") & "'"
+                            FIL_NO &= ", '" & Replace(JISYFDW2(22, i), "'", "''") & "'"
+                            FIL_NO &= ",'" & If(WW_J300104.Trim <> "", Mid(WW_J300104, 1, 2).Replace("'", "''"), "") & "'"
+                            FIL_NO &= ",'" & If(WW_J300104.Trim <> "", Mid(WW_J300104, 3, 2).Replace("'", "''"), "") & "'"
+                            FIL_NO &= ",'" & If(WW_J300104.Trim <> "", Mid(WW_J300104, 5, 2).Replace("'", "''"), "") & "'"
                             If WW_NENDO.Trim <> "" And WW_J300104.Trim <> "" Then
-                                FIL_NO &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J300104.Trim & "'") & "'"
+                                FIL_NO &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J300104.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 FIL_NO &= ",''"
                             End If
                             FIL_NO &= "," & Val(JISYFDW2(23, i))
                             FIL_NO &= "," & Val(JISYFDW2(24, i)) / 100000
                             FIL_NO &= "," & Val(JISYFDW2(25, i))
-                            FIL_NO &= ", '" & JISYFDW2(26, i) & "'"
-                            FIL_NO &= ",'" & If(WW_J300105.Trim <> "", WW_J300105.Substring(0, 2), "") & "'"
-                            FIL_NO &= ",'" & If(WW_J300105.Trim <> "", WW_J300105.Substring(2, 2), "") & "'"
-                            FIL_NO &= ",'" & If(WW_J300105.Trim <> "", WW_J300105.Substring(4, 2), "") & "'"
+                            FIL_NO &= ", '" & Replace(JISYFDW2(26, i), "'", "''") & "'"
+                            FIL_NO &= ",'" & If(WW_J300105.Trim <> "", Mid(WW_J300105, 1, 2).Replace("'", "''"), "") & "'"
+                            FIL_NO &= ",'" & If(WW_J300105.Trim <> "", Mid(WW_J300105, 3, 2).Replace("'", "''"), "") & "'"
+                            FIL_NO &= ",'" & If(WW_J300105.Trim <> "", Mid(WW_J300105, 5, 2).Replace("'", "''"), "") & "'"
                             If WW_NENDO.Trim <> "" And WW_J300105.Trim <> "" Then
-                                FIL_NO &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J300105.Trim & "'") & "'"
+                                FIL_NO &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J300105.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 FIL_NO &= ",''"
                             End If
                             FIL_NO &= "," & Val(JISYFDW2(27, i))
                             FIL_NO &= "," & Val(JISYFDW2(28, i)) / 100000
                             FIL_NO &= "," & Val(JISYFDW2(29, i))
-                            FIL_NO &= ", '" & JISYFDW2(30, i) & "'"
-                            FIL_NO &= ",'" & If(WW_J300106.Trim <> "", WW_J300106.Substring(0, 2), "") & "'"
-                            FIL_NO &= ",'" & If(WW_J300106.Trim <> "", WW_J300106.Substring(2, 2), "") & "'"
-                            FIL_NO &= ",'" & If(WW_J300106.Trim <> "", WW_J300106.Substring(4, 2), "") & "'"
+                            FIL_NO &= ", '" & Replace(JISYFDW2(30, i), "'", "''") & "'"
+                            FIL_NO &= ",'" & If(WW_J300106.Trim <> "", Mid(WW_J300106, 1, 2).Replace("'", "''"), "") & "'"
+                            FIL_NO &= ",'" & If(WW_J300106.Trim <> "", Mid(WW_J300106, 3, 2).Replace("'", "''"), "") & "'"
+                            FIL_NO &= ",'" & If(WW_J300106.Trim <> "", Mid(WW_J300106, 5, 2).Replace("'", "''"), "") & "'"
                             If WW_NENDO.Trim <> "" And WW_J300106.Trim <> "" Then
-                                FIL_NO &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J300106.Trim & "'") & "'"
+                                FIL_NO &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J300106.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 FIL_NO &= ",''"
                             End If
                             FIL_NO &= "," & Val(JISYFDW2(31, i))
                             FIL_NO &= "," & Val(JISYFDW2(32, i)) / 100000
                             FIL_NO &= "," & Val(JISYFDW2(33, i))
-                            FIL_NO &= ", '" & JISYFDW2(34, i) & "'"
-                            FIL_NO &= ",'" & If(WW_J300107.Trim <> "", WW_J300107.Substring(0, 2), "") & "'"
-                            FIL_NO &= ",'" & If(WW_J300107.Trim <> "", WW_J300107.Substring(2, 2), "") & "'"
-                            FIL_NO &= ",'" & If(WW_J300107.Trim <> "", WW_J300107.Substring(4, 2), "") & "'"
+                            FIL_NO &= ", '" & Replace(JISYFDW2(34, i), "'", "''") & "'"
+                            FIL_NO &= ",'" & If(WW_J300107.Trim <> "", Mid(WW_J300107, 1, 2).Replace("'", "''"), "") & "'"
+                            FIL_NO &= ",'" & If(WW_J300107.Trim <> "", Mid(WW_J300107, 3, 2).Replace("'", "''"), "") & "'"
+                            FIL_NO &= ",'" & If(WW_J300107.Trim <> "", Mid(WW_J300107, 5, 2).Replace("'", "''"), "") & "'"
                             If WW_NENDO.Trim <> "" And WW_J300107.Trim <> "" Then
-                                FIL_NO &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J300107.Trim & "'") & "'"
+                                FIL_NO &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J300107.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 FIL_NO &= ",''"
                             End If
                             FIL_NO &= "," & Val(JISYFDW2(35, i))
                             FIL_NO &= "," & Val(JISYFDW2(36, i)) / 100000
                             FIL_NO &= "," & Val(JISYFDW2(37, i))
-                            FIL_NO &= ", '" & JISYFDW2(38, i) & "'"
-                            FIL_NO &= ",'" & If(WW_J300108.Trim <> "", WW_J300108.Substring(0, 2), "") & "'"
-                            FIL_NO &= ",'" & If(WW_J300108.Trim <> "", WW_J300108.Substring(2, 2), "") & "'"
-                            FIL_NO &= ",'" & If(WW_J300108.Trim <> "", WW_J300108.Substring(4, 2), "") & "'"
+                            FIL_NO &= ", '" & Replace(JISYFDW2(38, i), "'", "''") & "'"
+                            FIL_NO &= ",'" & If(WW_J300108.Trim <> "", Mid(WW_J300108, 1, 2).Replace("'", "''"), "") & "'"
+                            FIL_NO &= ",'" & If(WW_J300108.Trim <> "", Mid(WW_J300108, 3, 2).Replace("'", "''"), "") & "'"
+                            FIL_NO &= ",'" & If(WW_J300108.Trim <> "", Mid(WW_J300108, 5, 2).Replace("'", "''"), "") & "'"
                             If WW_NENDO.Trim <> "" And WW_J300108.Trim <> "" Then
-                                FIL_NO &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J300108.Trim & "'") & "'"
+                                FIL_NO &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J300108.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 FIL_NO &= ",''"
                             End If
                             FIL_NO &= "," & Val(JISYFDW2(39, i))
                             FIL_NO &= "," & Val(JISYFDW2(40, i)) / 100000
                             FIL_NO &= "," & Val(JISYFDW2(41, i))
-                            FIL_NO &= ", '" & JISYFDW2(42, i) & "'"
-                            FIL_NO &= ",'" & If(WW_J300109.Trim <> "", WW_J300109.Substring(0, 2), "") & "'"
-                            FIL_NO &= ",'" & If(WW_J300109.Trim <> "", WW_J300109.Substring(2, 2), "") & "'"
-                            FIL_NO &= ",'" & If(WW_J300109.Trim <> "", WW_J300109.Substring(4, 2), "") & "'"
+                            FIL_NO &= ", '" & Replace(JISYFDW2(42, i), "'", "''") & "'"
+                            FIL_NO &= ",'" & If(WW_J300109.Trim <> "", Mid(WW_J300109, 1, 2).Replace("'", "''"), "") & "'"
+                            FIL_NO &= ",'" & If(WW_J300109.Trim <> "", Mid(WW_J300109, 3, 2).Replace("'", "''"), "") & "'"
+                            FIL_NO &= ",'" & If(WW_J300109.Trim <> "", Mid(WW_J300109, 5, 2).Replace("'", "''"), "") & "'"
                             If WW_NENDO.Trim <> "" And WW_J300109.Trim <> "" Then
-                                FIL_NO &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J300109.Trim & "'") & "'"
+                                FIL_NO &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J300109.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 FIL_NO &= ",''"
                             End If
@@ -636,108 +636,108 @@ Partial Public Class FPDCLASSjH30
 
                             FIL_NO &= "," & Val(WW_DATA04(0))
                             FIL_NO &= "," & Val(WW_DATA04(1))
-                            FIL_NO &= ", '" & WW_DATA04(2) & "'"
-                            FIL_NO &= ",'" & If(WW_J400101.Trim <> "", WW_J400101.Substring(0, 2), "") & "'"
-                            FIL_NO &= ",'" & If(WW_J400101.Trim <> "", WW_J400101.Substring(2, 2), "") & "'"
-                            FIL_NO &= ",'" & If(WW_J400101.Trim <> "", WW_J400101.Substring(4, 2), "") & "'"
+                            FIL_NO &= ", '" & Replace(WW_DATA04(2), "'", "''") & "'"
+                            FIL_NO &= ",'" & If(WW_J400101.Trim <> "", Mid(WW_J400101, 1, 2).Replace("'", "''"), "") & "'"
+                            FIL_NO &= ",'" & If(WW_J400101.Trim <> "", Mid(WW_J400101, 3, 2).Replace("'", "''"), "") & "'"
+                            FIL_NO &= ",'" & If(WW_J400101.Trim <> "", Mid(WW_J400101, 5, 2).Replace("'", "''"), "") & "'"
                             If WW_NENDO.Trim <> "" And WW_J400101.Trim <> "" Then
-                                FIL_NO &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J400101.Trim & "'") & "'"
+                                FIL_NO &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J400101.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 FIL_NO &= ",''"
                             End If
                             FIL_NO &= "," & Val(WW_DATA04(3))
                             FIL_NO &= "," & Val(WW_DATA04(4)) / 100000
                             FIL_NO &= "," & Val(WW_DATA04(5))
-                            FIL_NO &= ", '" & WW_DATA04(6) & "'"
-                            FIL_NO &= ",'" & If(WW_J400102.Trim <> "", WW_J400102.Substring(0, 2), "") & "'"
-                            FIL_NO &= ",'" & If(WW_J400102.Trim <> "", WW_J400102.Substring(2, 2), "") & "'"
-                            FIL_NO &= ",'" & If(WW_J400102.Trim <> "", WW_J400102.Substring(4, 2), "") & "'"
+                            FIL_NO &= ", '" & Replace(WW_DATA04(6), "'", "''") & "'"
+                            FIL_NO &= ",'" & If(WW_J400102.Trim <> "", Mid(WW_J400102, 1, 2).Replace("'", "''"), "") & "'"
+                            FIL_NO &= ",'" & If(WW_J400102.Trim <> "", Mid(WW_J400102, 3, 2).Replace("'", "''"), "") & "'"
+                            FIL_NO &= ",'" & If(WW_J400102.Trim <> "", Mid(WW_J400102, 5, 2).Replace("'", "''"), "") & "'"
                             If WW_NENDO.Trim <> "" And WW_J400102.Trim <> "" Then
-                                FIL_NO &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J400102.Trim & "'") & "'"
+                                FIL_NO &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J400102.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 FIL_NO &= ",''"
                             End If
                             FIL_NO &= "," & Val(WW_DATA04(7))
                             FIL_NO &= "," & Val(WW_DATA04(8)) / 100000
                             FIL_NO &= "," & Val(WW_DATA04(9))
-                            FIL_NO &= ", '" & WW_DATA04(10) & "'"
-                            FIL_NO &= ",'" & If(WW_J400103.Trim <> "", WW_J400103.Substring(0, 2), "") & "'"
-                            FIL_NO &= ",'" & If(WW_J400103.Trim <> "", WW_J400103.Substring(2, 2), "") & "'"
-                            FIL_NO &= ",'" & If(WW_J400103.Trim <> "", WW_J400103.Substring(4, 2), "") & "'"
+                            FIL_NO &= ", '" & Replace(WW_DATA04(10), "'", "''") & "'"
+                            FIL_NO &= ",'" & If(WW_J400103.Trim <> "", Mid(WW_J400103, 1, 2).Replace("'", "''"), "") & "'"
+                            FIL_NO &= ",'" & If(WW_J400103.Trim <> "", Mid(WW_J400103, 3, 2).Replace("'", "''"), "") & "'"
+                            FIL_NO &= ",'" & If(WW_J400103.Trim <> "", Mid(WW_J400103, 5, 2).Replace("'", "''"), "") & "'"
                             If WW_NENDO.Trim <> "" And WW_J400103.Trim <> "" Then
-                                FIL_NO &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J400103.Trim & "'") & "'"
+                                FIL_NO &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J400103.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 FIL_NO &= ",''"
                             End If
                             FIL_NO &= "," & Val(WW_DATA04(11))
                             FIL_NO &= "," & Val(WW_DATA04(12)) / 100000
                             FIL_NO &= "," & Val(WW_DATA04(13))
-                            FIL_NO &= ", '" & WW_DATA04(14) & "'"
-                            FIL_NO &= ",'" & If(WW_J400104.Trim <> "", WW_J400104.Substring(0, 2), "") & "'"
-                            FIL_NO &= ",'" & If(WW_J400104.Trim <> "", WW_J400104.Substring(2, 2), "") & "'"
-                            FIL_NO &= ",'" & If(WW_J400104.Trim <> "", WW_J400104.Substring(4, 2), "") & "'"
+                            FIL_NO &= ", '" & Replace(WW_DATA04(14), "'", "''") & "'"
+                            FIL_NO &= ",'" & If(WW_J400104.Trim <> "", Mid(WW_J400104, 1, 2).Replace("'", "''"), "") & "'"
+                            FIL_NO &= ",'" & If(WW_J400104.Trim <> "", Mid(WW_J400104, 3, 2).Replace("'", "''"), "") & "'"
+                            FIL_NO &= ",'" & If(WW_J400104.Trim <> "", Mid(WW_J400104, 5, 2).Replace("'", "''"), "") & "'"
                             If WW_NENDO.Trim <> "" And WW_J400104.Trim <> "" Then
-                                FIL_NO &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J400104.Trim & "'") & "'"
+                                FIL_NO &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J400104.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 FIL_NO &= ",''"
                             End If
                             FIL_NO &= "," & Val(WW_DATA04(15))
                             FIL_NO &= "," & Val(WW_DATA04(16)) / 100000
                             FIL_NO &= "," & Val(WW_DATA04(17))
-                            FIL_NO &= ", '" & WW_DATA04(18) & "'"
-                            FIL_NO &= ",'" & If(WW_J400105.Trim <> "", WW_J400105.Substring(0, 2), "") & "'"
-                            FIL_NO &= ",'" & If(WW_J400105.Trim <> "", WW_J400105.Substring(2, 2), "") & "'"
-                            FIL_NO &= ",'" & If(WW_J400105.Trim <> "", WW_J400105.Substring(4, 2), "") & "'"
+                            FIL_NO &= ", '" & Replace(WW_DATA04(18), "'", "''") & "'"
+                            FIL_NO &= ",'" & If(WW_J400105.Trim <> "", Mid(WW_J400105, 1, 2).Replace("'", "''"), "") & "'"
+                            FIL_NO &= ",'" & If(WW_J400105.Trim <> "", Mid(WW_J400105, 3, 2).Replace("'", "''"), "") & "'"
+                            FIL_NO &= ",'" & If(WW_J400105.Trim <> "", Mid(WW_J400105, 5, 2).Replace("'", "''"), "") & "'"
                             If WW_NENDO.Trim <> "" And WW_J400105.Trim <> "" Then
-                                FIL_NO &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J400105.Trim & "'") & "'"
+                                FIL_NO &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J400105.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 FIL_NO &= ",''"
                             End If
                             FIL_NO &= "," & Val(WW_DATA04(19))
                             FIL_NO &= "," & Val(WW_DATA04(20)) / 100000
                             FIL_NO &= "," & Val(WW_DATA04(21))
-                            FIL_NO &= ", '" & WW_DATA04(22) & "'"
-                            FIL_NO &= ",'" & If(WW_J400106.Trim <> "", WW_J400106.Substring(0, 2), "") & "'"
-                            FIL_NO &= ",'" & If(WW_J400106.Trim <> "", WW_J400106.Substring(2, 2), "") & "'"
-                            FIL_NO &= ",'" & If(WW_J400106.Trim <> "", WW_J400106.Substring(4, 2), "") & "'"
+                            FIL_NO &= ", '" & Replace(WW_DATA04(22), "'", "''") & "'"
+                            FIL_NO &= ",'" & If(WW_J400106.Trim <> "", Mid(WW_J400106, 1, 2).Replace("'", "''"), "") & "'"
+                            FIL_NO &= ",'" & If(WW_J400106.Trim <> "", Mid(WW_J400106, 3, 2).Replace("'", "''"), "") & "'"
+                            FIL_NO &= ",'" & If(WW_J400106.Trim <> "", Mid(WW_J400106, 5, 2).Replace("'", "''"), "") & "'"
                             If WW_NENDO.Trim <> "" And WW_J400106.Trim <> "" Then
-                                FIL_NO &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J400106.Trim & "'") & "'"
+                                FIL_NO &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J400106.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 FIL_NO &= ",''"
                             End If
                             FIL_NO &= "," & Val(WW_DATA04(23))
                             FIL_NO &= "," & Val(WW_DATA04(24)) / 100000
                             FIL_NO &= "," & Val(WW_DATA04(25))
-                            FIL_NO &= ", '" & WW_DATA04(26) & "'"
-                            FIL_NO &= ",'" & If(WW_J400107.Trim <> "", WW_J400107.Substring(0, 2), "") & "'"
-                            FIL_NO &= ",'" & If(WW_J400107.Trim <> "", WW_J400107.Substring(2, 2), "") & "'"
-                            FIL_NO &= ",'" & If(WW_J400107.Trim <> "", WW_J400107.Substring(4, 2), "") & "'"
+                            FIL_NO &= ", '" & Replace(WW_DATA04(26), "'", "''") & "'"
+                            FIL_NO &= ",'" & If(WW_J400107.Trim <> "", Mid(WW_J400107, 1, 2).Replace("'", "''"), "") & "'"
+                            FIL_NO &= ",'" & If(WW_J400107.Trim <> "", Mid(WW_J400107, 3, 2).Replace("'", "''"), "") & "'"
+                            FIL_NO &= ",'" & If(WW_J400107.Trim <> "", Mid(WW_J400107, 5, 2).Replace("'", "''"), "") & "'"
                             If WW_NENDO.Trim <> "" And WW_J400107.Trim <> "" Then
-                                FIL_NO &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J400107.Trim & "'") & "'"
+                                FIL_NO &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J400107.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 FIL_NO &= ",''"
                             End If
                             FIL_NO &= "," & Val(WW_DATA04(27))
                             FIL_NO &= "," & Val(WW_DATA04(28)) / 100000
                             FIL_NO &= "," & Val(WW_DATA04(29))
-                            FIL_NO &= ", '" & WW_DATA04(30) & "'"
-                            FIL_NO &= ",'" & If(WW_J400108.Trim <> "", WW_J400108.Substring(0, 2), "") & "'"
-                            FIL_NO &= ",'" & If(WW_J400108.Trim <> "", WW_J400108.Substring(2, 2), "") & "'"
-                            FIL_NO &= ",'" & If(WW_J400108.Trim <> "", WW_J400108.Substring(4, 2), "") & "'"
+                            FIL_NO &= ", '" & Replace(WW_DATA04(30), "'", "''") & "'"
+                            FIL_NO &= ",'" & If(WW_J400108.Trim <> "", Mid(WW_J400108, 1, 2).Replace("'", "''"), "") & "'"
+                            FIL_NO &= ",'" & If(WW_J400108.Trim <> "", Mid(WW_J400108, 3, 2).Replace("'", "''"), "") & "'"
+                            FIL_NO &= ",'" & If(WW_J400108.Trim <> "", Mid(WW_J400108, 5, 2).Replace("'", "''"), "") & "'"
                             If WW_NENDO.Trim <> "" And WW_J400108.Trim <> "" Then
-                                FIL_NO &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J400108.Trim & "'") & "'"
+                                FIL_NO &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J400108.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 FIL_NO &= ",''"
                             End If
                             FIL_NO &= "," & Val(WW_DATA04(31))
                             FIL_NO &= "," & Val(WW_DATA04(32)) / 100000
                             FIL_NO &= "," & Val(WW_DATA04(33))
-                            FIL_NO &= ", '" & WW_DATA04(34) & "'"
-                            FIL_NO &= ",'" & If(WW_J400109.Trim <> "", WW_J400109.Substring(0, 2), "") & "'"
-                            FIL_NO &= ",'" & If(WW_J400109.Trim <> "", WW_J400109.Substring(2, 2), "") & "'"
-                            FIL_NO &= ",'" & If(WW_J400109.Trim <> "", WW_J400109.Substring(4, 2), "") & "'"
+                            FIL_NO &= ", '" & Replace(WW_DATA04(34), "'", "''") & "'"
+                            FIL_NO &= ",'" & If(WW_J400109.Trim <> "", Mid(WW_J400109, 1, 2).Replace("'", "''"), "") & "'"
+                            FIL_NO &= ",'" & If(WW_J400109.Trim <> "", Mid(WW_J400109, 3, 2).Replace("'", "''"), "") & "'"
+                            FIL_NO &= ",'" & If(WW_J400109.Trim <> "", Mid(WW_J400109, 5, 2).Replace("'", "''"), "") & "'"
                             If WW_NENDO.Trim <> "" And WW_J400109.Trim <> "" Then
-                                FIL_NO &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J400109.Trim & "'") & "'"
+                                FIL_NO &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & WW_NENDOym & "' AND 区分=2 AND CD='" & WW_J400109.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 FIL_NO &= ",''"
                             End If

@@ -57,108 +57,108 @@ Partial Public Class FPDCLASSjH30
                         sqlxx &= ",CHKKEY = '" & g主キー & "'"
                         sqlxx &= ",J1021 = " & Val(JISYFDW2(8, i))
                         sqlxx &= ",J1031 = " & Val(JISYFDW2(9, i))
-                        sqlxx &= ",J100101 = '" & JISYFDW2(10, i) & "'"
-                        sqlxx &= ",J100201 = '" & If(g事業機構名称１101.Trim <> "", g事業機構名称１101.Substring(0, 2), "") & "'"
-                        sqlxx &= ",J100301 = '" & If(g事業機構名称１101.Trim <> "", g事業機構名称１101.Substring(2, 2), "") & "'"
-                        sqlxx &= ",J100401 = '" & If(g事業機構名称１101.Trim <> "", g事業機構名称１101.Substring(4, 2), "") & "'"
+                        sqlxx &= ",J100101 = '" & Replace(JISYFDW2(10, i), "'", "''") & "'"
+                        sqlxx &= ",J100201 = '" & If(g事業機構名称１101.Trim <> "", Mid(g事業機構名称１101, 1, 2).Replace("'", "''"), "") & "'"
+                        sqlxx &= ",J100301 = '" & If(g事業機構名称１101.Trim <> "", Mid(g事業機構名称１101, 3, 2).Replace("'", "''"), "") & "'"
+                        sqlxx &= ",J100401 = '" & If(g事業機構名称１101.Trim <> "", Mid(g事業機構名称１101, 5, 2).Replace("'", "''"), "") & "'"
                         If g年度.Trim <> "" And g事業機構名称１101.Trim <> "" Then
-                            sqlxx &= ",J104001 = '" & Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & g事業機構名称１101.Trim & "'") & "'"
+                            sqlxx &= ",J104001 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & g事業機構名称１101.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             sqlxx &= ",J104001 = ''"
                         End If
                         sqlxx &= ",J104101 = " & Val(JISYFDW2(11, i))
                         sqlxx &= ",J104401 = " & Val(JISYFDW2(12, i)) / 100000
                         sqlxx &= ",J104501 = " & Val(JISYFDW2(13, i))
-                        sqlxx &= ",J100102 = '" & JISYFDW2(14, i) & "'"
-                        sqlxx &= ",J100202 = '" & If(g事業機構名称１201.Trim <> "", g事業機構名称１201.Substring(0, 2), "") & "'"
-                        sqlxx &= ",J100302 = '" & If(g事業機構名称１201.Trim <> "", g事業機構名称１201.Substring(2, 2), "") & "'"
-                        sqlxx &= ",J100402 = '" & If(g事業機構名称１201.Trim <> "", g事業機構名称１201.Substring(4, 2), "") & "'"
+                        sqlxx &= ",J100102 = '" & Replace(JISYFDW2(14, i), "'", "''") & "'"
+                        sqlxx &= ",J100202 = '" & If(g事業機構名称１201.Trim <> "", Mid(g事業機構名称１201, 1, 2).Replace("'", "''"), "") & "'"
+                        sqlxx &= ",J100302 = '" & If(g事業機構名称１201.Trim <> "", Mid(g事業機構名称１201, 3, 2).Replace("'", "''"), "") & "'"
+                        sqlxx &= ",J100402 = '" & If(g事業機構名称１201.Trim <> "", Mid(g事業機構名称１201, 5, 2).Replace("'", "''"), "") & "'"
                         If g年度.Trim <> "" And g事業機構名称１201.Trim <> "" Then
-                            sqlxx &= ",J104002 = '" & Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & g事業機構名称１201.Trim & "'") & "'"
+                            sqlxx &= ",J104002 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & g事業機構名称１201.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             sqlxx &= ",J104002 = ''"
                         End If
                         sqlxx &= ",J104102 = " & Val(JISYFDW2(15, i))
                         sqlxx &= ",J104402 = " & Val(JISYFDW2(16, i)) / 100000
                         sqlxx &= ",J104502 = " & Val(JISYFDW2(17, i))
-                        sqlxx &= ",J100103 = '" & JISYFDW2(18, i) & "'"
-                        sqlxx &= ",J100203 = '" & If(g事業機構名称１301.Trim <> "", g事業機構名称１301.Substring(0, 2), "") & "'"
-                        sqlxx &= ",J100303 = '" & If(g事業機構名称１301.Trim <> "", g事業機構名称１301.Substring(2, 2), "") & "'"
-                        sqlxx &= ",J100403 = '" & If(g事業機構名称１301.Trim <> "", g事業機構名称１301.Substring(4, 2), "") & "'"
+                        sqlxx &= ",J100103 = '" & Replace(JISYFDW2(18, i), "'", "''") & "'"
+                        sqlxx &= ",J100203 = '" & If(g事業機構名称１301.Trim <> "", Mid(g事業機構名称１301, 1, 2).Replace("'", "''"), "") & "'"
+                        sqlxx &= ",J100303 = '" & If(g事業機構名称１301.Trim <> "", Mid(g事業機構名称１301, 3, 2).Replace("'", "''"), "") & "'"
+                        sqlxx &= ",J100403 = '" & If(g事業機構名称１301.Trim <> "", Mid(g事業機構名称１301, 5, 2).Replace("'", "''"), "") & "'"
                         If g年度.Trim <> "" And g事業機構名称１301.Trim <> "" Then
-                            sqlxx &= ",J104003 = '" & Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & g事業機構名称１301.Trim & "'") & "'"
+                            sqlxx &= ",J104003 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & g事業機構名称１301.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             sqlxx &= ",J104003 = ''"
                         End If
                         sqlxx &= ",J104103 = " & Val(JISYFDW2(19, i))
                         sqlxx &= ",J104403 = " & Val(JISYFDW2(20, i)) / 100000
                         sqlxx &= ",J104503 = " & Val(JISYFDW2(21, i))
-                        sqlxx &= ",J100104 = '" & JISYFDW2(22, i) & "'"
-                        sqlxx &= ",J100204 = '" & If(g事業機構名称１401.Trim <> "", g事業機構名称１401.Substring(0, 2), "") & "'"
-                        sqlxx &= ",J100304 = '" & If(g事業機構名称１401.Trim <> "", g事業機構名称１401.Substring(2, 2), "") & "'"
-                        sqlxx &= ",J100404 = '" & If(g事業機構名称１401.Trim <> "", g事業機構名称１401.Substring(4, 2), "") & "'"
+                        sqlxx &= ",J100104 = '" & Replace(JISYFDW2(22, i), "'", "''") & "'"
+                        sqlxx &= ",J100204 = '" & If(g事業機構名称１401.Trim <> "", Mid(g事業機構名称１401, 1, 2).Replace("'", "''"), "") & "'"
+                        sqlxx &= ",J100304 = '" & If(g事業機構名称１401.Trim <> "", Mid(g事業機構名称１401, 3, 2).Replace("'", "''"), "") & "'"
+                        sqlxx &= ",J100404 = '" & If(g事業機構名称１401.Trim <> "", Mid(g事業機構名称１401, 5, 2).Replace("'", "''"), "") & "'"
                         If g年度.Trim <> "" And g事業機構名称１401.Trim <> "" Then
-                            sqlxx &= ",J104004 = '" & Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & g事業機構名称１401.Trim & "'") & "'"
+                            sqlxx &= ",J104004 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & g事業機構名称１401.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             sqlxx &= ",J104004 = ''"
                         End If
                         sqlxx &= ",J104104 = " & Val(JISYFDW2(23, i))
                         sqlxx &= ",J104404 = " & Val(JISYFDW2(24, i)) / 100000
                         sqlxx &= ",J104504 = " & Val(JISYFDW2(25, i))
-                        sqlxx &= ",J100105 = '" & JISYFDW2(26, i) & "'"
-                        sqlxx &= ",J100205 = '" & If(g事業機構名称１501.Trim <> "", g事業機構名称１501.Substring(0, 2), "") & "'"
-                        sqlxx &= ",J100305 = '" & If(g事業機構名称１501.Trim <> "", g事業機構名称１501.Substring(2, 2), "") & "'"
-                        sqlxx &= ",J100405 = '" & If(g事業機構名称１501.Trim <> "", g事業機構名称１501.Substring(4, 2), "") & "'"
+                        sqlxx &= ",J100105 = '" & Replace(JISYFDW2(26, i), "'", "''") & "'"
+                        sqlxx &= ",J100205 = '" & If(g事業機構名称１501.Trim <> "", Mid(g事業機構名称１501, 1, 2).Replace("'", "''"), "") & "'"
+                        sqlxx &= ",J100305 = '" & If(g事業機構名称１501.Trim <> "", Mid(g事業機構名称１501, 3, 2).Replace("'", "''"), "") & "'"
+                        sqlxx &= ",J100405 = '" & If(g事業機構名称１501.Trim <> "", Mid(g事業機構名称１501, 5, 2).Replace("'", "''"), "") & "'"
                         If g年度.Trim <> "" And g事業機構名称１501.Trim <> "" Then
-                            sqlxx &= ",J104005 = '" & Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & g事業機構名称１501.Trim & "'") & "'"
+                            sqlxx &= ",J104005 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & g事業機構名称１501.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             sqlxx &= ",J104005 = ''"
                         End If
                         sqlxx &= ",J104105 = " & Val(JISYFDW2(27, i))
                         sqlxx &= ",J104405 = " & Val(JISYFDW2(28, i)) / 100000
                         sqlxx &= ",J104505 = " & Val(JISYFDW2(29, i))
-                        sqlxx &= ",J100106 = '" & JISYFDW2(30, i) & "'"
-                        sqlxx &= ",J100206 = '" & If(g事業機構名称１601.Trim <> "", g事業機構名称１601.Substring(0, 2), "") & "'"
-                        sqlxx &= ",J100306 = '" & If(g事業機構名称１601.Trim <> "", g事業機構名称１601.Substring(2, 2), "") & "'"
-                        sqlxx &= ",J100406 = '" & If(g事業機構名称１601.Trim <> "", g事業機構名称１601.Substring(4, 2), "") & "'"
+                        sqlxx &= ",J100106 = '" & Replace(JISYFDW2(30, i), "'", "''") & "'"
+                        sqlxx &= ",J100206 = '" & If(g事業機構名称１601.Trim <> "", Mid(g事業機構名称１601, 1, 2).Replace("'", "''"), "") & "'"
+                        sqlxx &= ",J100306 = '" & If(g事業機構名称１601.Trim <> "", Mid(g事業機構名称１601, 3, 2).Replace("'", "''"), "") & "'"
+                        sqlxx &= ",J100406 = '" & If(g事業機構名称１601.Trim <> "", Mid(g事業機構名称１601, 5, 2).Replace("'", "''"), "") & "'"
                         If g年度.Trim <> "" And g事業機構名称１601.Trim <> "" Then
-                            sqlxx &= ",J104006 = '" & Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & g事業機構名称１601.Trim & "'") & "'"
+                            sqlxx &= ",J104006 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & g事業機構名称１601.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             sqlxx &= ",J104006 = ''"
                         End If
                         sqlxx &= ",J104106 = " & Val(JISYFDW2(31, i))
                         sqlxx &= ",J104406 = " & Val(JISYFDW2(32, i)) / 100000
                         sqlxx &= ",J104506 = " & Val(JISYFDW2(33, i))
-                        sqlxx &= ",J100107 = '" & JISYFDW2(34, i) & "'"
-                        sqlxx &= ",J100207 = '" & If(g事業機構名称１701.Trim <> "", g事業機構名称１701.Substring(0, 2), "") & "'"
-                        sqlxx &= ",J100307 = '" & If(g事業機構名称１701.Trim <> "", g事業機構名称１701.Substring(2, 2), "") & "'"
-                        sqlxx &= ",J100407 = '" & If(g事業機構名称１701.Trim <> "", g事業機構名称１701.Substring(4, 2), "") & "'"
+                        sqlxx &= ",J100107 = '" & Replace(JISYFDW2(34, i), "'", "''") & "'"
+                        sqlxx &= ",J100207 = '" & If(g事業機構名称１701.Trim <> "", Mid(g事業機構名称１701, 1, 2).Replace("'", "''"), "") & "'"
+                        sqlxx &= ",J100307 = '" & If(g事業機構名称１701.Trim <> "", Mid(g事業機構名称１701, 3, 2).Replace("'", "''"), "") & "'"
+                        sqlxx &= ",J100407 = '" & If(g事業機構名称１701.Trim <> "", Mid(g事業機構名称１701, 5, 2).Replace("'", "''"), "") & "'"
                         If g年度.Trim <> "" And g事業機構名称１701.Trim <> "" Then
-                            sqlxx &= ",J104007 = '" & Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & g事業機構名称１701.Trim & "'") & "'"
+                            sqlxx &= ",J104007 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & g事業機構名称１701.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             sqlxx &= ",J104007 = ''"
                         End If
                         sqlxx &= ",J104107 = " & Val(JISYFDW2(35, i))
                         sqlxx &= ",J104407 = " & Val(JISYFDW2(36, i)) / 100000
                         sqlxx &= ",J104507 = " & Val(JISYFDW2(37, i))
-                        sqlxx &= ",J100108 = '" & JISYFDW2(38, i) & "'"
-                        sqlxx &= ",J100208 = '" & If(g事業機構名称１801.Trim <> "", g事業機構名称１801.Substring(0, 2), "") & "'"
-                        sqlxx &= ",J100308 = '" & If(g事業機構名称１801.Trim <> "", g事業機構名称１801.Substring(2, 2), "") & "'"
-                        sqlxx &= ",J100408 = '" & If(g事業機構名称１801.Trim <> "", g事業機構名称１801.Substring(4, 2), "") & "'"
+                        sqlxx &= ",J100108 = '" & Replace(JISYFDW2(38, i), "'", "''") & "'"
+                        sqlxx &= ",J100208 = '" & If(g事業機構名称１801.Trim <> "", Mid(g事業機構名称１801, 1, 2).Replace("'", "''"), "") & "'"
+                        sqlxx &= ",J100308 = '" & If(g事業機構名称１801.Trim <> "", Mid(g事業機構名称１801, 3, 2).Replace("'", "''"), "") & "'"
+                        sqlxx &= ",J100408 = '" & If(g事業機構名称１801.Trim <> "", Mid(g事業機構名称１801, 5, 2).Replace("'", "''"), "") & "'"
                         If g年度.Trim <> "" And g事業機構名称１801.Trim <> "" Then
-                            sqlxx &= ",J104008 = '" & Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & g事業機構名称１801.Trim & "'") & "'"
+                            sqlxx &= ",J104008 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & g事業機構名称１801.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             sqlxx &= ",J104008 = ''"
                         End If
                         sqlxx &= ",J104108 = " & Val(JISYFDW2(39, i))
                         sqlxx &= ",J104408 = " & Val(JISYFDW2(40, i)) / 100000
                         sqlxx &= ",J104508 = " & Val(JISYFDW2(41, i))
-                        sqlxx &= ",J100109 = '" & JISYFDW2(42, i) & "'"
-                        sqlxx &= ",J100209 = '" & If(g事業機構名称１901.Trim <> "", g事業機構名称１901.Substring(0, 2), "") & "'"
-                        sqlxx &= ",J100309 = '" & If(g事業機構名称１901.Trim <> "", g事業機構名称１901.Substring(2, 2), "") & "'"
-                        sqlxx &= ",J100409 = '" & If(g事業機構名称１901.Trim <> "", g事業機構名称１901.Substring(4, 2), "") & "'"
+                        sqlxx &= ",J100109 = '" & Replace(JISYFDW2(42, i), "'", "''") & "'"
+                        sqlxx &= ",J100209 = '" & If(g事業機構名称１901.Trim <> "", Mid(g事業機構名称１901, 1, 2).Replace("'", "''"), "") & "'"
+                        sqlxx &= ",J100309 = '" & If(g事業機構名称１901.Trim <> "", Mid(g事業機構名称１901, 3, 2).Replace("'", "''"), "") & "'"
+                        sqlxx &= ",J100409 = '" & If(g事業機構名称１901.Trim <> "", Mid(g事業機構名称１901, 5, 2).Replace("'", "''"), "") & "'"
                         If g年度.Trim <> "" And g事業機構名称１901.Trim <> "" Then
-                            sqlxx &= ",J104009 = '" & Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & g事業機構名称１901.Trim & "'") & "'"
+                            sqlxx &= ",J104009 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & g事業機構名称１901.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             sqlxx &= ",J104009 = ''"
                         End If
@@ -171,108 +171,108 @@ Partial Public Class FPDCLASSjH30
                         sqlxx &= ",J1215 = " & Val(JISYFDW2(50, i))
                         sqlxx &= ",J2021 = " & Val(wj2(0))
                         sqlxx &= ",J2031 = " & Val(wj2(1))
-                        sqlxx &= ",J200101 = '" & wj2(2) & "'"
-                        sqlxx &= ",J200201 = '" & If(W事業機構名称１102.Trim <> "", W事業機構名称１102.Substring(0, 2), "") & "'"
-                        sqlxx &= ",J200301 = '" & If(W事業機構名称１102.Trim <> "", W事業機構名称１102.Substring(2, 2), "") & "'"
-                        sqlxx &= ",J200401 = '" & If(W事業機構名称１102.Trim <> "", W事業機構名称１102.Substring(4, 2), "") & "'"
+                        sqlxx &= ",J200101 = '" & Replace(wj2(2), "'", "''") & "'"
+                        sqlxx &= ",J200201 = '" & If(W事業機構名称１102.Trim <> "", Mid(W事業機構名称１102, 1, 2).Replace("'", "''"), "") & "'"
+                        sqlxx &= ",J200301 = '" & If(W事業機構名称１102.Trim <> "", Mid(W事業機構名称１102, 3, 2).Replace("'", "''"), "") & "'"
+                        sqlxx &= ",J200401 = '" & If(W事業機構名称１102.Trim <> "", Mid(W事業機構名称１102, 5, 2).Replace("'", "''"), "") & "'"
                         If g年度.Trim <> "" And W事業機構名称１102.Trim <> "" Then
-                            sqlxx &= ",J204001 = '" & Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & W事業機構名称１102.Trim & "'") & "'"
+                            sqlxx &= ",J204001 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & W事業機構名称１102.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             sqlxx &= ",J204001 = ''"
                         End If
                         sqlxx &= ",J204101 = " & Val(wj2(3))
                         sqlxx &= ",J204401 = " & Val(wj2(4)) / 100000
                         sqlxx &= ",J204501 = " & Val(wj2(5))
-                        sqlxx &= ",J200102 = '" & wj2(6) & "'"
-                        sqlxx &= ",J200202 = '" & If(W事業機構名称１202.Trim <> "", W事業機構名称１202.Substring(0, 2), "") & "'"
-                        sqlxx &= ",J200302 = '" & If(W事業機構名称１202.Trim <> "", W事業機構名称１202.Substring(2, 2), "") & "'"
-                        sqlxx &= ",J200402 = '" & If(W事業機構名称１202.Trim <> "", W事業機構名称１202.Substring(4, 2), "") & "'"
+                        sqlxx &= ",J200102 = '" & Replace(wj2(6), "'", "''") & "'"
+                        sqlxx &= ",J200202 = '" & If(W事業機構名称１202.Trim <> "", Mid(W事業機構名称１202, 1, 2).Replace("'", "''"), "") & "'"
+                        sqlxx &= ",J200302 = '" & If(W事業機構名称１202.Trim <> "", Mid(W事業機構名称１202, 3, 2).Replace("'", "''"), "") & "'"
+                        sqlxx &= ",J200402 = '" & If(W事業機構名称１202.Trim <> "", Mid(W事業機構名称１202, 5, 2).Replace("'", "''"), "") & "'"
                         If g年度.Trim <> "" And W事業機構名称１202.Trim <> "" Then
-                            sqlxx &= ",J204002 = '" & Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & W事業機構名称１202.Trim & "'") & "'"
+                            sqlxx &= ",J204002 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & W事業機構名称１202.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             sqlxx &= ",J204002 = ''"
                         End If
                         sqlxx &= ",J204102 = " & Val(wj2(7))
                         sqlxx &= ",J204402 = " & Val(wj2(8)) / 100000
                         sqlxx &= ",J204502 = " & Val(wj2(9))
-                        sqlxx &= ",J200103 = '" & wj2(10) & "'"
-                        sqlxx &= ",J200203 = '" & If(W事業機構名称１302.Trim <> "", W事業機構名称１302.Substring(0, 2), "") & "'"
-                        sqlxx &= ",J200303 = '" & If(W事業機構名称１302.Trim <> "", W事業機構名称１302.Substring(2, 2), "") & "'"
-                        sqlxx &= ",J200403 = '" & If(W事業機構名称１302.Trim <> "", W事業機構名称１302.Substring(4, 2), "") & "'"
+                        sqlxx &= ",J200103 = '" & Replace(wj2(10), "'", "''") & "'"
+                        sqlxx &= ",J200203 = '" & If(W事業機構名称１302.Trim <> "", Mid(W事業機構名称１302, 1, 2).Replace("'", "''"), "") & "'"
+                        sqlxx &= ",J200303 = '" & If(W事業機構名称１302.Trim <> "", Mid(W事業機構名称１302, 3, 2).Replace("'", "''"), "") & "'"
+                        sqlxx &= ",J200403 = '" & If(W事業機構名称１302.Trim <> "", Mid(W事業機構名称１302, 5, 2).Replace("'", "''"), "") & "'"
                         If g年度.Trim <> "" And W事業機構名称１302.Trim <> "" Then
-                            sqlxx &= ",J204003 = '" & Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & W事業機構名称１302.Trim & "'") & "'"
+                            sqlxx &= ",J204003 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & W事業機構名称１302.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             sqlxx &= ",J204003 = ''"
                         End If
                         sqlxx &= ",J204103 = " & Val(wj2(11))
                         sqlxx &= ",J204403 = " & Val(wj2(12)) / 100000
                         sqlxx &= ",J204503 = " & Val(wj2(13))
-                        sqlxx &= ",J200104 = '" & wj2(14) & "'"
-                        sqlxx &= ",J200204 = '" & If(W事業機構名称１402.Trim <> "", W事業機構名称１402.Substring(0, 2), "") & "'"
-                        sqlxx &= ",J200304 = '" & If(W事業機構名称１402.Trim <> "", W事業機構名称１402.Substring(2, 2), "") & "'"
-                        sqlxx &= ",J200404 = '" & If(W事業機構名称１402.Trim <> "", W事業機構名称１402.Substring(4, 2), "") & "'"
+                        sqlxx &= ",J200104 = '" & Replace(wj2(14), "'", "''") & "'"
+                        sqlxx &= ",J200204 = '" & If(W事業機構名称１402.Trim <> "", Mid(W事業機構名称１402, 1, 2).Replace("'", "''"), "") & "'"
+                        sqlxx &= ",J200304 = '" & If(W事業機構名称１402.Trim <> "", Mid(W事業機構名称１402, 3, 2).Replace("'", "''"), "") & "'"
+                        sqlxx &= ",J200404 = '" & If(W事業機構名称１402.Trim <> "", Mid(W事業機構名称１402, 5, 2).Replace("'", "''"), "") & "'"
                         If g年度.Trim <> "" And W事業機構名称１402.Trim <> "" Then
-                            sqlxx &= ",J204004 = '" & Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & W事業機構名称１402.Trim & "'") & "'"
+                            sqlxx &= ",J204004 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & W事業機構名称１402.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             sqlxx &= ",J204004 = ''"
                         End If
                         sqlxx &= ",J204104 = " & Val(wj2(15))
                         sqlxx &= ",J204404 = " & Val(wj2(16)) / 100000
                         sqlxx &= ",J204504 = " & Val(wj2(17))
-                        sqlxx &= ",J200105 = '" & wj2(18) & "'"
-                        sqlxx &= ",J200205 = '" & If(W事業機構名称１502.Trim <> "", W事業機構名称１502.Substring(0, 2), "") & "'"
-                        sqlxx &= ",J200305 = '" & If(W事業機構名称１502.Trim <> "", W事業機構名称１502.Substring(2, 2), "") & "'"
-                        sqlxx &= ",J200405 = '" & If(W事業機構名称１502.Trim <> "", W事業機構名称１502.Substring(4, 2), "") & "'"
+                        sqlxx &= ",J200105 = '" & Replace(wj2(18), "'", "''") & "'"
+                        sqlxx &= ",J200205 = '" & If(W事業機構名称１502.Trim <> "", Mid(W事業機構名称１502, 1, 2).Replace("'", "''"), "") & "'"
+                        sqlxx &= ",J200305 = '" & If(W事業機構名称１502.Trim <> "", Mid(W事業機構名称１502, 3, 2).Replace("'", "''"), "") & "'"
+                        sqlxx &= ",J200405 = '" & If(W事業機構名称１502.Trim <> "", Mid(W事業機構名称１502, 5, 2).Replace("'", "''"), "") & "'"
                         If g年度.Trim <> "" And W事業機構名称１502.Trim <> "" Then
-                            sqlxx &= ",J204005 = '" & Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & W事業機構名称１502.Trim & "'") & "'"
+                            sqlxx &= ",J204005 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & W事業機構名称１502.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             sqlxx &= ",J204005 = ''"
                         End If
                         sqlxx &= ",J204105 = " & Val(wj2(19))
                         sqlxx &= ",J204405 = " & Val(wj2(20)) / 100000
                         sqlxx &= ",J204505 = " & Val(wj2(21))
-                        sqlxx &= ",J200106 = '" & wj2(22) & "'"
-                        sqlxx &= ",J200206 = '" & If(W事業機構名称１602.Trim <> "", W事業機構名称１602.Substring(0, 2), "") & "'"
-                        sqlxx &= ",J200306 = '" & If(W事業機構名称１602.Trim <> "", W事業機構名称１602.Substring(2, 2), "") & "'"
-                        sqlxx &= ",J200406 = '" & If(W事業機構名称１602.Trim <> "", W事業機構名称１602.Substring(4, 2), "") & "'"
+                        sqlxx &= ",J200106 = '" & Replace(wj2(22), "'", "''") & "'"
+                        sqlxx &= ",J200206 = '" & If(W事業機構名称１602.Trim <> "", Mid(W事業機構名称１602, 1, 2).Replace("'", "''"), "") & "'"
+                        sqlxx &= ",J200306 = '" & If(W事業機構名称１602.Trim <> "", Mid(W事業機構名称１602, 3, 2).Replace("'", "''"), "") & "'"
+                        sqlxx &= ",J200406 = '" & If(W事業機構名称１602.Trim <> "", Mid(W事業機構名称１602, 5, 2).Replace("'", "''"), "") & "'"
                         If g年度.Trim <> "" And W事業機構名称１602.Trim <> "" Then
-                            sqlxx &= ",J204006 = '" & Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & W事業機構名称１602.Trim & "'") & "'"
+                            sqlxx &= ",J204006 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & W事業機構名称１602.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             sqlxx &= ",J204006 = ''"
                         End If
                         sqlxx &= ",J204106 = " & Val(wj2(23))
                         sqlxx &= ",J204406 = " & Val(wj2(24)) / 100000
                         sqlxx &= ",J204506 = " & Val(wj2(25))
-                        sqlxx &= ",J200107 = '" & wj2(26) & "'"
-                        sqlxx &= ",J200207 = '" & If(W事業機構名称１702.Trim <> "", W事業機構名称１702.Substring(0, 2), "") & "'"
-                        sqlxx &= ",J200307 = '" & If(W事業機構名称１702.Trim <> "", W事業機構名称１702.Substring(2, 2), "") & "'"
-                        sqlxx &= ",J200407 = '" & If(W事業機構名称１702.Trim <> "", W事業機構名称１702.Substring(4, 2), "") & "'"
+                        sqlxx &= ",J200107 = '" & Replace(wj2(26), "'", "''") & "'"
+                        sqlxx &= ",J200207 = '" & If(W事業機構名称１702.Trim <> "", Mid(W事業機構名称１702, 1, 2).Replace("'", "''"), "") & "'"
+                        sqlxx &= ",J200307 = '" & If(W事業機構名称１702.Trim <> "", Mid(W事業機構名称１702, 3, 2).Replace("'", "''"), "") & "'"
+                        sqlxx &= ",J200407 = '" & If(W事業機構名称１702.Trim <> "", Mid(W事業機構名称１702, 5, 2).Replace("'", "''"), "") & "'"
                         If g年度.Trim <> "" And W事業機構名称１702.Trim <> "" Then
-                            sqlxx &= ",J204007 = '" & Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & W事業機構名称１702.Trim & "'") & "'"
+                            sqlxx &= ",J204007 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & W事業機構名称１702.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             sqlxx &= ",J204007 = ''"
                         End If
                         sqlxx &= ",J204107 = " & Val(wj2(27))
                         sqlxx &= ",J204407 = " & Val(wj2(28)) / 100000
                         sqlxx &= ",J204507 = " & Val(wj2(29))
-                        sqlxx &= ",J200108 = '" & wj2(30) & "'"
-                        sqlxx &= ",J200208 = '" & If(W事業機構名称１802.Trim <> "", W事業機構名称１802.Substring(0, 2), "") & "'"
-                        sqlxx &= ",J200308 = '" & If(W事業機構名称１802.Trim <> "", W事業機構名称１802.Substring(2, 2), "") & "'"
-                        sqlxx &= ",J200408 = '" & If(W事業機構名称１802.Trim <> "", W事業機構名称１802.Substring(4, 2), "") & "'"
+                        sqlxx &= ",J200108 = '" & Replace(wj2(30), "'", "''") & "'"
+                        sqlxx &= ",J200208 = '" & If(W事業機構名称１802.Trim <> "", Mid(W事業機構名称１802, 1, 2).Replace("'", "''"), "") & "'"
+                        sqlxx &= ",J200308 = '" & If(W事業機構名称１802.Trim <> "", Mid(W事業機構名称１802, 3, 2).Replace("'", "''"), "") & "'"
+                        sqlxx &= ",J200408 = '" & If(W事業機構名称１802.Trim <> "", Mid(W事業機構名称１802, 5, 2).Replace("'", "''"), "") & "'"
                         If g年度.Trim <> "" And W事業機構名称１802.Trim <> "" Then
-                            sqlxx &= ",J204008 = '" & Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & W事業機構名称１802.Trim & "'") & "'"
+                            sqlxx &= ",J204008 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & W事業機構名称１802.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             sqlxx &= ",J204008 = ''"
                         End If
                         sqlxx &= ",J204108 = " & Val(wj2(31))
                         sqlxx &= ",J204408 = " & Val(wj2(32)) / 100000
                         sqlxx &= ",J204508 = " & Val(wj2(33))
-                        sqlxx &= ",J200109 = '" & wj2(34) & "'"
-                        sqlxx &= ",J200209 = '" & If(W事業機構名称１902.Trim <> "", W事業機構名称１902.Substring(0, 2), "") & "'"
-                        sqlxx &= ",J200309 = '" & If(W事業機構名称１902.Trim <> "", W事業機構名称１902.Substring(2, 2), "") & "'"
-                        sqlxx &= ",J200409 = '" & If(W事業機構名称１902.Trim <> "", W事業機構名称１902.Substring(4, 2), "") & "'"
+                        sqlxx &= ",J200109 = '" & Replace(wj2(34), "'", "''") & "'"
+                        sqlxx &= ",J200209 = '" & If(W事業機構名称１902.Trim <> "", Mid(W事業機構名称１902, 1, 2).Replace("'", "''"), "") & "'"
+                        sqlxx &= ",J200309 = '" & If(W事業機構名称１902.Trim <> "", Mid(W事業機構名称１902, 3, 2).Replace("'", "''"), "") & "'"
+                        sqlxx &= ",J200409 = '" & If(W事業機構名称１902.Trim <> "", Mid(W事業機構名称１902, 5, 2).Replace("'", "''"), "") & "'"
                         If g年度.Trim <> "" And W事業機構名称１902.Trim <> "" Then
-                            sqlxx &= ",J204009 = '" & Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & W事業機構名称１902.Trim & "'") & "'"
+                            sqlxx &= ",J204009 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & W事業機構名称１902.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             sqlxx &= ",J204009 = ''"
                         End If
@@ -465,108 +465,108 @@ Partial Public Class FPDCLASSjH30
                             sqlxx &= ",'" & g主キー & "'"
                             sqlxx &= "," & Val(JISYFDW2(8, i))
                             sqlxx &= "," & Val(JISYFDW2(9, i))
-                            sqlxx &= ", '" & JISYFDW2(10, i) & "'"
-                            sqlxx &= ",'" & If(g事業機構名称１101.Trim <> "", g事業機構名称１101.Substring(0, 2), "") & "'"
-                            sqlxx &= ",'" & If(g事業機構名称１101.Trim <> "", g事業機構名称１101.Substring(2, 2), "") & "'"
-                            sqlxx &= ",'" & If(g事業機構名称１101.Trim <> "", g事業機構名称１101.Substring(4, 2), "") & "'"
+                            sqlxx &= ", '" & Replace(JISYFDW2(10, i), "'", "''") & "'"
+                            sqlxx &= ",'" & If(g事業機構名称１101.Trim <> "", Mid(g事業機構名称１101, 1, 2).Replace("'", "''"), "") & "'"
+                            sqlxx &= ",'" & If(g事業機構名称１101.Trim <> "", Mid(g事業機構名称１101, 3, 2).Replace("'", "''"), "") & "'"
+                            sqlxx &= ",'" & If(g事業機構名称１101.Trim <> "", Mid(g事業機構名称１101, 5, 2).Replace("'", "''"), "") & "'"
                             If g年度.Trim <> "" And g事業機構名称１101.Trim <> "" Then
-                                sqlxx &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & g事業機構名称１101.Trim & "'") & "'"
+                                sqlxx &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & g事業機構名称１101.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 sqlxx &= ",''"
                             End If
                             sqlxx &= "," & Val(JISYFDW2(11, i))
                             sqlxx &= "," & Val(JISYFDW2(12, i)) / 100000
                             sqlxx &= "," & Val(JISYFDW2(13, i))
-                            sqlxx &= ", '" & JISYFDW2(14, i) & "'"
-                            sqlxx &= ",'" & If(g事業機構名称１201.Trim <> "", g事業機構名称１201.Substring(0, 2), "") & "'"
-                            sqlxx &= ",'" & If(g事業機構名称１201.Trim <> "", g事業機構名称１201.Substring(2, 2), "") & "'"
-                            sqlxx &= ",'" & If(g事業機構名称１201.Trim <> "", g事業機構名称１201.Substring(4, 2), "") & "'"
+                            sqlxx &= ", '" & Replace(JISYFDW2(14, i), "'", "''") & "'"
+                            sqlxx &= ",'" & If(g事業機構名称１201.Trim <> "", Mid(g事業機構名称１201, 1, 2).Replace("'", "''"), "") & "'"
+                            sqlxx &= ",'" & If(g事業機構名称１201.Trim <> "", Mid(g事業機構名称１201, 3, 2).Replace("'", "''"), "") & "'"
+                            sqlxx &= ",'" & If(g事業機構名称１201.Trim <> "", Mid(g事業機構名称１201, 5, 2).Replace("'", "''"), "") & "'"
                             If g年度.Trim <> "" And g事業機構名称１201.Trim <> "" Then
-                                sqlxx &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & g事業機構名称１201.Trim & "'") & "'"
+                                sqlxx &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & g事業機構名称１201.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 sqlxx &= ",''"
                             End If
                             sqlxx &= "," & Val(JISYFDW2(15, i))
                             sqlxx &= "," & Val(JISYFDW2(16, i)) / 100000
                             sqlxx &= "," & Val(JISYFDW2(17, i))
-                            sqlxx &= ", '" & JISYFDW2(18, i) & "'"
-                            sqlxx &= ",'" & If(g事業機構名称１301.Trim <> "", g事業機構名称１301.Substring(0, 2), "") & "'"
-                            sqlxx &= ",'" & If(g事業機構名称１301.Trim <> "", g事業機構名称１301.Substring(2, 2), "") & "'"
-                            sqlxx &= ",'" & If(g事業機構名称１301.Trim <> "", g事業機構名称１301.Substring(4, 2), "") & "'"
+                            sqlxx &= ", '" & Replace(JISYFDW2(18, i), "'", "''") & "'"
+                            sqlxx &= ",'" & If(g事業機構名称１301.Trim <> "", Mid(g事業機構名称１301, 1, 2).Replace("'", "''"), "") & "'"
+                            sqlxx &= ",'" & If(g事業機構名称１301.Trim <> "", Mid(g事業機構名称１301, 3, 2).Replace("'", "''"), "") & "'"
+                            sqlxx &= ",'" & If(g事業機構名称１301.Trim <> "", Mid(g事業機構名称１301, 5, 2).Replace("'", "''"), "") & "'"
                             If g年度.Trim <> "" And g事業機構名称１301.Trim <> "" Then
-                                sqlxx &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & g事業機構名称１301.Trim & "'") & "'"
+                                sqlxx &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & g事業機構名称１301.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 sqlxx &= ",''"
                             End If
                             sqlxx &= "," & Val(JISYFDW2(19, i))
                             sqlxx &= "," & Val(JISYFDW2(20, i)) / 100000
                             sqlxx &= "," & Val(JISYFDW2(21, i))
-                            sqlxx &= ", '" & JISYFDW2(22, i) & "'"
-                            sqlxx &= ",'" & If(g事業機構名称１401.Trim <> "", g事業機構名称１401.Substring(0, 2), "") & "'"
-                            sqlxx &= ",'" & If(g事業機構名称１401.Trim <> "", g事業機構名称１401.Substring(2, 2), "") & "'"
-                            sqlxx &= ",'" & If(g事業機構名称１401.Trim <> "", g事業機構名称１401.Substring(4, 2), "") & "'"
+                            sqlxx &= ", '" & Replace(JISYFDW2(22, i), "'", "''") & "'"
+                            sqlxx &= ",'" & If(g事業機構名称１401.Trim <> "", Mid(g事業機構名称１401, 1, 2).Replace("'", "''"), "") & "'"
+                            sqlxx &= ",'" & If(g事業機構名称１401.Trim <> "", Mid(g事業機構名称１401, 3, 2).Replace("'", "''"), "") & "'"
+                            sqlxx &= ",'" & If(g事業機構名称１401.Trim <> "", Mid(g事業機構名称１401, 5, 2).Replace("'", "''"), "") & "'"
                             If g年度.Trim <> "" And g事業機構名称１401.Trim <> "" Then
-                                sqlxx &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & g事業機構名称１401.Trim & "'") & "'"
+                                sqlxx &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & g事業機構名称１401.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 sqlxx &= ",''"
                             End If
                             sqlxx &= "," & Val(JISYFDW2(23, i))
                             sqlxx &= "," & Val(JISYFDW2(24, i)) / 100000
                             sqlxx &= "," & Val(JISYFDW2(25, i))
-                            sqlxx &= ", '" & JISYFDW2(26, i) & "'"
-                            sqlxx &= ",'" & If(g事業機構名称１501.Trim <> "", g事業機構名称１501.Substring(0, 2), "") & "'"
-                            sqlxx &= ",'" & If(g事業機構名称１501.Trim <> "", g事業機構名称１501.Substring(2, 2), "") & "'"
-                            sqlxx &= ",'" & If(g事業機構名称１501.Trim <> "", g事業機構名称１501.Substring(4, 2), "") & "'"
+                            sqlxx &= ", '" & Replace(JISYFDW2(26, i), "'", "''") & "'"
+                            sqlxx &= ",'" & If(g事業機構名称１501.Trim <> "", Mid(g事業機構名称１501, 1, 2).Replace("'", "''"), "") & "'"
+                            sqlxx &= ",'" & If(g事業機構名称１501.Trim <> "", Mid(g事業機構名称１501, 3, 2).Replace("'", "''"), "") & "'"
+                            sqlxx &= ",'" & If(g事業機構名称１501.Trim <> "", Mid(g事業機構名称１501, 5, 2).Replace("'", "''"), "") & "'"
                             If g年度.Trim <> "" And g事業機構名称１501.Trim <> "" Then
-                                sqlxx &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & g事業機構名称１501.Trim & "'") & "'"
+                                sqlxx &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & g事業機構名称１501.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 sqlxx &= ",''"
                             End If
                             sqlxx &= "," & Val(JISYFDW2(27, i))
                             sqlxx &= "," & Val(JISYFDW2(28, i)) / 100000
                             sqlxx &= "," & Val(JISYFDW2(29, i))
-                            sqlxx &= ", '" & JISYFDW2(30, i) & "'"
-                            sqlxx &= ",'" & If(g事業機構名称１601.Trim <> "", g事業機構名称１601.Substring(0, 2), "") & "'"
-                            sqlxx &= ",'" & If(g事業機構名称１601.Trim <> "", g事業機構名称１601.Substring(2, 2), "") & "'"
-                            sqlxx &= ",'" & If(g事業機構名称１601.Trim <> "", g事業機構名称１601.Substring(4, 2), "") & "'"
+                            sqlxx &= ", '" & Replace(JISYFDW2(30, i), "'", "''") & "'"
+                            sqlxx &= ",'" & If(g事業機構名称１601.Trim <> "", Mid(g事業機構名称１601, 1, 2).Replace("'", "''"), "") & "'"
+                            sqlxx &= ",'" & If(g事業機構名称１601.Trim <> "", Mid(g事業機構名称１601, 3, 2).Replace("'", "''"), "") & "'"
+                            sqlxx &= ",'" & If(g事業機構名称１601.Trim <> "", Mid(g事業機構名称１601, 5, 2).Replace("'", "''"), "") & "'"
                             If g年度.Trim <> "" And g事業機構名称１601.Trim <> "" Then
-                                sqlxx &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & g事業機構名称１601.Trim & "'") & "'"
+                                sqlxx &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & g事業機構名称１601.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 sqlxx &= ",''"
                             End If
                             sqlxx &= "," & Val(JISYFDW2(31, i))
                             sqlxx &= "," & Val(JISYFDW2(32, i)) / 100000
                             sqlxx &= "," & Val(JISYFDW2(33, i))
-                            sqlxx &= ", '" & JISYFDW2(34, i) & "'"
-                            sqlxx &= ",'" & If(g事業機構名称１701.Trim <> "", g事業機構名称１701.Substring(0, 2), "") & "'"
-                            sqlxx &= ",'" & If(g事業機構名称１701.Trim <> "", g事業機構名称１701.Substring(2, 2), "") & "'"
-                            sqlxx &= ",'" & If(g事業機構名称１701.Trim <> "", g事業機構名称１701.Substring(4, 2), "") & "'"
+                            sqlxx &= ", '" & Replace(JISYFDW2(34, i), "'", "''") & "'"
+                            sqlxx &= ",'" & If(g事業機構名称１701.Trim <> "", Mid(g事業機構名称１701, 1, 2).Replace("'", "''"), "") & "'"
+                            sqlxx &= ",'" & If(g事業機構名称１701.Trim <> "", Mid(g事業機構名称１701, 3, 2).Replace("'", "''"), "") & "'"
+                            sqlxx &= ",'" & If(g事業機構名称１701.Trim <> "", Mid(g事業機構名称１701, 5, 2).Replace("'", "''"), "") & "'"
                             If g年度.Trim <> "" And g事業機構名称１701.Trim <> "" Then
-                                sqlxx &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & g事業機構名称１701.Trim & "'") & "'"
+                                sqlxx &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & g事業機構名称１701.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 sqlxx &= ",''"
                             End If
                             sqlxx &= "," & Val(JISYFDW2(35, i))
                             sqlxx &= "," & Val(JISYFDW2(36, i)) / 100000
                             sqlxx &= "," & Val(JISYFDW2(37, i))
-                            sqlxx &= ", '" & JISYFDW2(38, i) & "'"
-                            sqlxx &= ",'" & If(g事業機構名称１801.Trim <> "", g事業機構名称１801.Substring(0, 2), "") & "'"
-                            sqlxx &= ",'" & If(g事業機構名称１801.Trim <> "", g事業機構名称１801.Substring(2, 2), "") & "'"
-                            sqlxx &= ",'" & If(g事業機構名称１801.Trim <> "", g事業機構名称１801.Substring(4, 2), "") & "'"
+                            sqlxx &= ", '" & Replace(JISYFDW2(38, i), "'", "''") & "'"
+                            sqlxx &= ",'" & If(g事業機構名称１801.Trim <> "", Mid(g事業機構名称１801, 1, 2).Replace("'", "''"), "") & "'"
+                            sqlxx &= ",'" & If(g事業機構名称１801.Trim <> "", Mid(g事業機構名称１801, 3, 2).Replace("'", "''"), "") & "'"
+                            sqlxx &= ",'" & If(g事業機構名称１801.Trim <> "", Mid(g事業機構名称１801, 5, 2).Replace("'", "''"), "") & "'"
                             If g年度.Trim <> "" And g事業機構名称１801.Trim <> "" Then
-                                sqlxx &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & g事業機構名称１801.Trim & "'") & "'"
+                                sqlxx &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & g事業機構名称１801.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 sqlxx &= ",''"
                             End If
                             sqlxx &= "," & Val(JISYFDW2(39, i))
                             sqlxx &= "," & Val(JISYFDW2(40, i)) / 100000
                             sqlxx &= "," & Val(JISYFDW2(41, i))
-                            sqlxx &= ", '" & JISYFDW2(42, i) & "'"
-                            sqlxx &= ",'" & If(g事業機構名称１901.Trim <> "", g事業機構名称１901.Substring(0, 2), "") & "'"
-                            sqlxx &= ",'" & If(g事業機構名称１901.Trim <> "", g事業機構名称１901.Substring(2, 2), "") & "'"
-                            sqlxx &= ",'" & If(g事業機構名称１901.Trim <> "", g事業機構名称１901.Substring(4, 2), "") & "'"
+                            sqlxx &= ", '" & Replace(JISYFDW2(42, i), "'", "''") & "'"
+                            sqlxx &= ",'" & If(g事業機構名称１901.Trim <> "", Mid(g事業機構名称１901, 1, 2).Replace("'", "''"), "") & "'"
+                            sqlxx &= ",'" & If(g事業機構名称１901.Trim <> "", Mid(g事業機構名称１901, 3, 2).Replace("'", "''"), "") & "'"
+                            sqlxx &= ",'" & If(g事業機構名称１901.Trim <> "", Mid(g事業機構名称１901, 5, 2).Replace("'", "''"), "") & "'"
                             If g年度.Trim <> "" And g事業機構名称１901.Trim <> "" Then
-                                sqlxx &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & g事業機構名称１901.Trim & "'") & "'"
+                                sqlxx &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & g事業機構名称１901.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 sqlxx &= ",''"
                             End If
@@ -579,108 +579,108 @@ Partial Public Class FPDCLASSjH30
                             sqlxx &= "," & Val(JISYFDW2(50, i))
                             sqlxx &= "," & Val(wj2(0))
                             sqlxx &= "," & Val(wj2(1))
-                            sqlxx &= ", '" & wj2(2) & "'"
-                            sqlxx &= ",'" & If(W事業機構名称１102.Trim <> "", W事業機構名称１102.Substring(0, 2), "") & "'"
-                            sqlxx &= ",'" & If(W事業機構名称１102.Trim <> "", W事業機構名称１102.Substring(2, 2), "") & "'"
-                            sqlxx &= ",'" & If(W事業機構名称１102.Trim <> "", W事業機構名称１102.Substring(4, 2), "") & "'"
+                            sqlxx &= ", '" & Replace(wj2(2), "'", "''") & "'"
+                            sqlxx &= ",'" & If(W事業機構名称１102.Trim <> "", Mid(W事業機構名称１102, 1, 2).Replace("'", "''"), "") & "'"
+                            sqlxx &= ",'" & If(W事業機構名称１102.Trim <> "", Mid(W事業機構名称１102, 3, 2).Replace("'", "''"), "") & "'"
+                            sqlxx &= ",'" & If(W事業機構名称１102.Trim <> "", Mid(W事業機構名称１102, 5, 2).Replace("'", "''"), "") & "'"
                             If g年度.Trim <> "" And W事業機構名称１102.Trim <> "" Then
-                                sqlxx &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & W事業機構名称１102.Trim & "'") & "'"
+                                sqlxx &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & W事業機構名称１102.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 sqlxx &= ",''"
                             End If
                             sqlxx &= "," & Val(wj2(3))
                             sqlxx &= "," & Val(wj2(4)) / 100000
                             sqlxx &= "," & Val(wj2(5))
-                            sqlxx &= ", '" & wj2(6) & "'"
-                            sqlxx &= ",'" & If(W事業機構名称１202.Trim <> "", W事業機構名称１202.Substring(0, 2), "") & "'"
-                            sqlxx &= ",'" & If(W事業機構名称１202.Trim <> "", W事業機構名称１202.Substring(2, 2), "") & "'"
-                            sqlxx &= ",'" & If(W事業機構名称１202.Trim <> "", W事業機構名称１202.Substring(4, 2), "") & "'"
+                            sqlxx &= ", '" & Replace(wj2(6), "'", "''") & "'"
+                            sqlxx &= ",'" & If(W事業機構名称１202.Trim <> "", Mid(W事業機構名称１202, 1, 2).Replace("'", "''"), "") & "'"
+                            sqlxx &= ",'" & If(W事業機構名称１202.Trim <> "", Mid(W事業機構名称１202, 3, 2).Replace("'", "''"), "") & "'"
+                            sqlxx &= ",'" & If(W事業機構名称１202.Trim <> "", Mid(W事業機構名称１202, 5, 2).Replace("'", "''"), "") & "'"
                             If g年度.Trim <> "" And W事業機構名称１202.Trim <> "" Then
-                                sqlxx &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & W事業機構名称１202.Trim & "'") & "'"
+                                sqlxx &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & W事業機構名称１202.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 sqlxx &= ",''"
                             End If
                             sqlxx &= "," & Val(wj2(7))
                             sqlxx &= "," & Val(wj2(8)) / 100000
                             sqlxx &= "," & Val(wj2(9))
-                            sqlxx &= ", '" & wj2(10) & "'"
-                            sqlxx &= ",'" & If(W事業機構名称１302.Trim <> "", W事業機構名称１302.Substring(0, 2), "") & "'"
-                            sqlxx &= ",'" & If(W事業機構名称１302.Trim <> "", W事業機構名称１302.Substring(2, 2), "") & "'"
-                            sqlxx &= ",'" & If(W事業機構名称１302.Trim <> "", W事業機構名称１302.Substring(4, 2), "") & "'"
+                            sqlxx &= ", '" & Replace(wj2(10), "'", "''") & "'"
+                            sqlxx &= ",'" & If(W事業機構名称１302.Trim <> "", Mid(W事業機構名称１302, 1, 2).Replace("'", "''"), "") & "'"
+                            sqlxx &= ",'" & If(W事業機構名称１302.Trim <> "", Mid(W事業機構名称１302, 3, 2).Replace("'", "''"), "") & "'"
+                            sqlxx &= ",'" & If(W事業機構名称１302.Trim <> "", Mid(W事業機構名称１302, 5, 2).Replace("'", "''"), "") & "'"
                             If g年度.Trim <> "" And W事業機構名称１302.Trim <> "" Then
-                                sqlxx &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & W事業機構名称１302.Trim & "'") & "'"
+                                sqlxx &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & W事業機構名称１302.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 sqlxx &= ",''"
                             End If
                             sqlxx &= "," & Val(wj2(11))
                             sqlxx &= "," & Val(wj2(12)) / 100000
                             sqlxx &= "," & Val(wj2(13))
-                            sqlxx &= ", '" & wj2(14) & "'"
-                            sqlxx &= ",'" & If(W事業機構名称１402.Trim <> "", W事業機構名称１402.Substring(0, 2), "") & "'"
-                            sqlxx &= ",'" & If(W事業機構名称１402.Trim <> "", W事業機構名称１402.Substring(2, 2), "") & "'"
-                            sqlxx &= ",'" & If(W事業機構名称１402.Trim <> "", W事業機構名称１402.Substring(4, 2), "") & "'"
+                            sqlxx &= ", '" & Replace(wj2(14), "'", "''") & "'"
+                            sqlxx &= ",'" & If(W事業機構名称１402.Trim <> "", Mid(W事業機構名称１402, 1, 2).Replace("'", "''"), "") & "'"
+                            sqlxx &= ",'" & If(W事業機構名称１402.Trim <> "", Mid(W事業機構名称１402, 3, 2).Replace("'", "''"), "") & "'"
+                            sqlxx &= ",'" & If(W事業機構名称１402.Trim <> "", Mid(W事業機構名称１402, 5, 2).Replace("'", "''"), "") & "'"
                             If g年度.Trim <> "" And W事業機構名称１402.Trim <> "" Then
-                                sqlxx &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & W事業機構名称１402.Trim & "'") & "'"
+                                sqlxx &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & W事業機構名称１402.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 sqlxx &= ",''"
                             End If
                             sqlxx &= "," & Val(wj2(15))
                             sqlxx &= "," & Val(wj2(16)) / 100000
                             sqlxx &= "," & Val(wj2(17))
-                            sqlxx &= ", '" & wj2(18) & "'"
-                            sqlxx &= ",'" & If(W事業機構名称１502.Trim <> "", W事業機構名称１502.Substring(0, 2), "") & "'"
-                            sqlxx &= ",'" & If(W事業機構名称１502.Trim <> "", W事業機構名称１502.Substring(2, 2), "") & "'"
-                            sqlxx &= ",'" & If(W事業機構名称１502.Trim <> "", W事業機構名称１502.Substring(4, 2), "") & "'"
+                            sqlxx &= ", '" & Replace(wj2(18), "'", "''") & "'"
+                            sqlxx &= ",'" & If(W事業機構名称１502.Trim <> "", Mid(W事業機構名称１502, 1, 2).Replace("'", "''"), "") & "'"
+                            sqlxx &= ",'" & If(W事業機構名称１502.Trim <> "", Mid(W事業機構名称１502, 3, 2).Replace("'", "''"), "") & "'"
+                            sqlxx &= ",'" & If(W事業機構名称１502.Trim <> "", Mid(W事業機構名称１502, 5, 2).Replace("'", "''"), "") & "'"
                             If g年度.Trim <> "" And W事業機構名称１502.Trim <> "" Then
-                                sqlxx &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & W事業機構名称１502.Trim & "'") & "'"
+                                sqlxx &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & W事業機構名称１502.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 sqlxx &= ",''"
                             End If
                             sqlxx &= "," & Val(wj2(19))
                             sqlxx &= "," & Val(wj2(20)) / 100000
                             sqlxx &= "," & Val(wj2(21))
-                            sqlxx &= ", '" & wj2(22) & "'"
-                            sqlxx &= ",'" & If(W事業機構名称１602.Trim <> "", W事業機構名称１602.Substring(0, 2), "") & "'"
-                            sqlxx &= ",'" & If(W事業機構名称１602.Trim <> "", W事業機構名称１602.Substring(2, 2), "") & "'"
-                            sqlxx &= ",'" & If(W事業機構名称１602.Trim <> "", W事業機構名称１602.Substring(4, 2), "") & "'"
+                            sqlxx &= ", '" & Replace(wj2(22), "'", "''") & "'"
+                            sqlxx &= ",'" & If(W事業機構名称１602.Trim <> "", Mid(W事業機構名称１602, 1, 2).Replace("'", "''"), "") & "'"
+                            sqlxx &= ",'" & If(W事業機構名称１602.Trim <> "", Mid(W事業機構名称１602, 3, 2).Replace("'", "''"), "") & "'"
+                            sqlxx &= ",'" & If(W事業機構名称１602.Trim <> "", Mid(W事業機構名称１602, 5, 2).Replace("'", "''"), "") & "'"
                             If g年度.Trim <> "" And W事業機構名称１602.Trim <> "" Then
-                                sqlxx &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & W事業機構名称１602.Trim & "'") & "'"
+                                sqlxx &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & W事業機構名称１602.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 sqlxx &= ",''"
                             End If
                             sqlxx &= "," & Val(wj2(23))
                             sqlxx &= "," & Val(wj2(24)) / 100000
                             sqlxx &= "," & Val(wj2(25))
-                            sqlxx &= ", '" & wj2(26) & "'"
-                            sqlxx &= ",'" & If(W事業機構名称１702.Trim <> "", W事業機構名称１702.Substring(0, 2), "") & "'"
-                            sqlxx &= ",'" & If(W事業機構名称１702.Trim <> "", W事業機構名称１702.Substring(2, 2), "") & "'"
-                            sqlxx &= ",'" & If(W事業機構名称１702.Trim <> "", W事業機構名称１702.Substring(4, 2), "") & "'"
+                            sqlxx &= ", '" & Replace(wj2(26), "'", "''") & "'"
+                            sqlxx &= ",'" & If(W事業機構名称１702.Trim <> "", Mid(W事業機構名称１702, 1, 2).Replace("'", "''"), "") & "'"
+                            sqlxx &= ",'" & If(W事業機構名称１702.Trim <> "", Mid(W事業機構名称１702, 3, 2).Replace("'", "''"), "") & "'"
+                            sqlxx &= ",'" & If(W事業機構名称１702.Trim <> "", Mid(W事業機構名称１702, 5, 2).Replace("'", "''"), "") & "'"
                             If g年度.Trim <> "" And W事業機構名称１702.Trim <> "" Then
-                                sqlxx &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & W事業機構名称１702.Trim & "'") & "'"
+                                sqlxx &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & W事業機構名称１702.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 sqlxx &= ",''"
                             End If
                             sqlxx &= "," & Val(wj2(27))
                             sqlxx &= "," & Val(wj2(28)) / 100000
                             sqlxx &= "," & Val(wj2(29))
-                            sqlxx &= ", '" & wj2(30) & "'"
-                            sqlxx &= ",'" & If(W事業機構名称１802.Trim <> "", W事業機構名称１802.Substring(0, 2), "") & "'"
-                            sqlxx &= ",'" & If(W事業機構名称１802.Trim <> "", W事業機構名称１802.Substring(2, 2), "") & "'"
-                            sqlxx &= ",'" & If(W事業機構名称１802.Trim <> "", W事業機構名称１802.Substring(4, 2), "") & "'"
+                            sqlxx &= ", '" & Replace(wj2(30), "'", "''") & "'"
+                            sqlxx &= ",'" & If(W事業機構名称１802.Trim <> "", Mid(W事業機構名称１802, 1, 2).Replace("'", "''"), "") & "'"
+                            sqlxx &= ",'" & If(W事業機構名称１802.Trim <> "", Mid(W事業機構名称１802, 3, 2).Replace("'", "''"), "") & "'"
+                            sqlxx &= ",'" & If(W事業機構名称１802.Trim <> "", Mid(W事業機構名称１802, 5, 2).Replace("'", "''"), "") & "'"
                             If g年度.Trim <> "" And W事業機構名称１802.Trim <> "" Then
-                                sqlxx &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & W事業機構名称１802.Trim & "'") & "'"
+                                sqlxx &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & W事業機構名称１802.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 sqlxx &= ",''"
                             End If
                             sqlxx &= "," & Val(wj2(31))
                             sqlxx &= "," & Val(wj2(32)) / 100000
                             sqlxx &= "," & Val(wj2(33))
-                            sqlxx &= ", '" & wj2(34) & "'"
-                            sqlxx &= ",'" & If(W事業機構名称１902.Trim <> "", W事業機構名称１902.Substring(0, 2), "") & "'"
-                            sqlxx &= ",'" & If(W事業機構名称１902.Trim <> "", W事業機構名称１902.Substring(2, 2), "") & "'"
-                            sqlxx &= ",'" & If(W事業機構名称１902.Trim <> "", W事業機構名称１902.Substring(4, 2), "") & "'"
+                            sqlxx &= ", '" & Replace(wj2(34), "'", "''") & "'"
+                            sqlxx &= ",'" & If(W事業機構名称１902.Trim <> "", Mid(W事業機構名称１902, 1, 2).Replace("'", "''"), "") & "'"
+                            sqlxx &= ",'" & If(W事業機構名称１902.Trim <> "", Mid(W事業機構名称１902, 3, 2).Replace("'", "''"), "") & "'"
+                            sqlxx &= ",'" & If(W事業機構名称１902.Trim <> "", Mid(W事業機構名称１902, 5, 2).Replace("'", "''"), "") & "'"
                             If g年度.Trim <> "" And W事業機構名称１902.Trim <> "" Then
-                                sqlxx &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & W事業機構名称１902.Trim & "'") & "'"
+                                sqlxx &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & s作成年度 & "' AND 区分=2 AND CD='" & W事業機構名称１902.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 sqlxx &= ",''"
                             End If

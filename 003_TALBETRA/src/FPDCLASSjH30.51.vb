@@ -77,9 +77,9 @@ Partial Public Class FPDCLASSjH30
                         strSql = strSql & ",J1031 = " & Val(JISYFDW2(9, k))
 
                         strSql = strSql & ",J100101 = '" & SqlLiteralText(JISYFDW2(10, k)) & "'"
-                        strSql = strSql & ",J100201 = '" & SqlLiteralText(If(w_j1003_01.Trim() <> "", w_j1003_01.Substring(0, 2), "")) & "'"
-                        strSql = strSql & ",J100301 = '" & SqlLiteralText(If(w_j1003_01.Trim() <> "", w_j1003_01.Substring(2, 2), "")) & "'"
-                        strSql = strSql & ",J100401 = '" & SqlLiteralText(If(w_j1003_01.Trim() <> "", w_j1003_01.Substring(4, 2), "")) & "'"
+                        strSql = strSql & ",J100201 = '" & SqlLiteralText(If(w_j1003_01.Trim() <> "", Mid(w_j1003_01, 1, 2), "")) & "'"
+                        strSql = strSql & ",J100301 = '" & SqlLiteralText(If(w_j1003_01.Trim() <> "", Mid(w_j1003_01, 3, 2), "")) & "'"
+                        strSql = strSql & ",J100401 = '" & SqlLiteralText(If(w_j1003_01.Trim() <> "", Mid(w_j1003_01, 5, 2), "")) & "'"
 
                         If nenka.Trim() <> "" And w_j1003_01.Trim() <> "" Then
                             strSql = strSql & ",J104001 = '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & NendoWork & "' AND 区分=2 AND CD='" & SqlLiteralText(w_j1003_01.Trim()) & "'")) & "'"
@@ -92,9 +92,9 @@ Partial Public Class FPDCLASSjH30
 
 
                         strSql = strSql & ",J100102 = '" & SqlLiteralText(JISYFDW2(14, k)) & "'"
-                        strSql = strSql & ",J100202 = '" & SqlLiteralText(If(w_j1003_02.Trim() <> "", w_j1003_02.Substring(0, 2), "")) & "'"
-                        strSql = strSql & ",J100302 = '" & SqlLiteralText(If(w_j1003_02.Trim() <> "", w_j1003_02.Substring(2, 2), "")) & "'"
-                        strSql = strSql & ",J100402 = '" & SqlLiteralText(If(w_j1003_02.Trim() <> "", w_j1003_02.Substring(4, 2), "")) & "'"
+                        strSql = strSql & ",J100202 = '" & SqlLiteralText(If(w_j1003_02.Trim() <> "", Mid(w_j1003_02, 1, 2), "")) & "'"
+                        strSql = strSql & ",J100302 = '" & SqlLiteralText(If(w_j1003_02.Trim() <> "", Mid(w_j1003_02, 3, 2), "")) & "'"
+                        strSql = strSql & ",J100402 = '" & SqlLiteralText(If(w_j1003_02.Trim() <> "", Mid(w_j1003_02, 5, 2), "")) & "'"
 
                         If nenka.Trim() <> "" And w_j1003_02.Trim() <> "" Then
                             strSql = strSql & ",J104002 = '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & NendoWork & "' AND 区分=2 AND CD='" & SqlLiteralText(w_j1003_02.Trim()) & "'")) & "'"
@@ -106,9 +106,9 @@ Partial Public Class FPDCLASSjH30
                         strSql = strSql & ",J104502 = " & Val(JISYFDW2(17, k))
 
                         strSql = strSql & ",J100103 = '" & SqlLiteralText(JISYFDW2(18, k)) & "'"
-                        strSql = strSql & ",J100203 = '" & SqlLiteralText(If(w_j1003_03.Trim() <> "", w_j1003_03.Substring(0, 2), "")) & "'"
-                        strSql = strSql & ",J100303 = '" & SqlLiteralText(If(w_j1003_03.Trim() <> "", w_j1003_03.Substring(2, 2), "")) & "'"
-                        strSql = strSql & ",J100403 = '" & SqlLiteralText(If(w_j1003_03.Trim() <> "", w_j1003_03.Substring(4, 2), "")) & "'"
+                        strSql = strSql & ",J100203 = '" & SqlLiteralText(If(w_j1003_03.Trim() <> "", Mid(w_j1003_03, 1, 2), "")) & "'"
+                        strSql = strSql & ",J100303 = '" & SqlLiteralText(If(w_j1003_03.Trim() <> "", Mid(w_j1003_03, 3, 2), "")) & "'"
+                        strSql = strSql & ",J100403 = '" & SqlLiteralText(If(w_j1003_03.Trim() <> "", Mid(w_j1003_03, 5, 2), "")) & "'"
 
                         If nenka.Trim() <> "" And w_j1003_03.Trim() <> "" Then
                             strSql = strSql & ",J104003 = '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & NendoWork & "' AND 区分=2 AND CD='" & SqlLiteralText(w_j1003_03.Trim()) & "'")) & "'"
@@ -120,9 +120,9 @@ Partial Public Class FPDCLASSjH30
                         strSql = strSql & ",J104503 = " & Val(JISYFDW2(21, k))
 
                         strSql = strSql & ",J100104 = '" & SqlLiteralText(JISYFDW2(22, k)) & "'"
-                        strSql = strSql & ",J100204 = '" & SqlLiteralText(If(w_j1003_04.Trim() <> "", w_j1003_04.Substring(0, 2), "")) & "'"
-                        strSql = strSql & ",J100304 = '" & SqlLiteralText(If(w_j1003_04.Trim() <> "", w_j1003_04.Substring(2, 2), "")) & "'"
-                        strSql = strSql & ",J100404 = '" & SqlLiteralText(If(w_j1003_04.Trim() <> "", w_j1003_04.Substring(4, 2), "")) & "'"
+                        strSql = strSql & ",J100204 = '" & SqlLiteralText(If(w_j1003_04.Trim() <> "", Mid(w_j1003_04, 1, 2), "")) & "'"
+                        strSql = strSql & ",J100304 = '" & SqlLiteralText(If(w_j1003_04.Trim() <> "", Mid(w_j1003_04, 3, 2), "")) & "'"
+                        strSql = strSql & ",J100404 = '" & SqlLiteralText(If(w_j1003_04.Trim() <> "", Mid(w_j1003_04, 5, 2), "")) & "'"
 
                         If nenka.Trim() <> "" And w_j1003_04.Trim() <> "" Then
                             strSql = strSql & ",J104004 = '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & NendoWork & "' AND 区分=2 AND CD='" & SqlLiteralText(w_j1003_04.Trim()) & "'")) & "'"
@@ -134,9 +134,9 @@ Partial Public Class FPDCLASSjH30
                         strSql = strSql & ",J104504 = " & Val(JISYFDW2(25, k))
 
                         strSql = strSql & ",J100105 = '" & SqlLiteralText(JISYFDW2(26, k)) & "'"
-                        strSql = strSql & ",J100205 = '" & SqlLiteralText(If(w_j1003_05.Trim() <> "", w_j1003_05.Substring(0, 2), "")) & "'"
-                        strSql = strSql & ",J100305 = '" & SqlLiteralText(If(w_j1003_05.Trim() <> "", w_j1003_05.Substring(2, 2), "")) & "'"
-                        strSql = strSql & ",J100405 = '" & SqlLiteralText(If(w_j1003_05.Trim() <> "", w_j1003_05.Substring(4, 2), "")) & "'"
+                        strSql = strSql & ",J100205 = '" & SqlLiteralText(If(w_j1003_05.Trim() <> "", Mid(w_j1003_05, 1, 2), "")) & "'"
+                        strSql = strSql & ",J100305 = '" & SqlLiteralText(If(w_j1003_05.Trim() <> "", Mid(w_j1003_05, 3, 2), "")) & "'"
+                        strSql = strSql & ",J100405 = '" & SqlLiteralText(If(w_j1003_05.Trim() <> "", Mid(w_j1003_05, 5, 2), "")) & "'"
 
                         If nenka.Trim() <> "" And w_j1003_05.Trim() <> "" Then
                             strSql = strSql & ",J104005 = '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & NendoWork & "' AND 区分=2 AND CD='" & SqlLiteralText(w_j1003_05.Trim()) & "'")) & "'"
@@ -148,9 +148,9 @@ Partial Public Class FPDCLASSjH30
                         strSql = strSql & ",J104505 = " & Val(JISYFDW2(29, k))
 
                         strSql = strSql & ",J100106 = '" & SqlLiteralText(JISYFDW2(30, k)) & "'"
-                        strSql = strSql & ",J100206 = '" & SqlLiteralText(If(w_j1003_06.Trim() <> "", w_j1003_06.Substring(0, 2), "")) & "'"
-                        strSql = strSql & ",J100306 = '" & SqlLiteralText(If(w_j1003_06.Trim() <> "", w_j1003_06.Substring(2, 2), "")) & "'"
-                        strSql = strSql & ",J100406 = '" & SqlLiteralText(If(w_j1003_06.Trim() <> "", w_j1003_06.Substring(4, 2), "")) & "'"
+                        strSql = strSql & ",J100206 = '" & SqlLiteralText(If(w_j1003_06.Trim() <> "", Mid(w_j1003_06, 1, 2), "")) & "'"
+                        strSql = strSql & ",J100306 = '" & SqlLiteralText(If(w_j1003_06.Trim() <> "", Mid(w_j1003_06, 3, 2), "")) & "'"
+                        strSql = strSql & ",J100406 = '" & SqlLiteralText(If(w_j1003_06.Trim() <> "", Mid(w_j1003_06, 5, 2), "")) & "'"
 
                         If nenka.Trim() <> "" And w_j1003_06.Trim() <> "" Then
                             strSql = strSql & ",J104006 = '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & NendoWork & "' AND 区分=2 AND CD='" & SqlLiteralText(w_j1003_06.Trim()) & "'")) & "'"
@@ -162,9 +162,9 @@ Partial Public Class FPDCLASSjH30
                         strSql = strSql & ",J104506 = " & Val(JISYFDW2(33, k))
 
                         strSql = strSql & ",J100107 = '" & SqlLiteralText(JISYFDW2(34, k)) & "'"
-                        strSql = strSql & ",J100207 = '" & SqlLiteralText(If(w_j1003_07.Trim() <> "", w_j1003_07.Substring(0, 2), "")) & "'"
-                        strSql = strSql & ",J100307 = '" & SqlLiteralText(If(w_j1003_07.Trim() <> "", w_j1003_07.Substring(2, 2), "")) & "'"
-                        strSql = strSql & ",J100407 = '" & SqlLiteralText(If(w_j1003_07.Trim() <> "", w_j1003_07.Substring(4, 2), "")) & "'"
+                        strSql = strSql & ",J100207 = '" & SqlLiteralText(If(w_j1003_07.Trim() <> "", Mid(w_j1003_07, 1, 2), "")) & "'"
+                        strSql = strSql & ",J100307 = '" & SqlLiteralText(If(w_j1003_07.Trim() <> "", Mid(w_j1003_07, 3, 2), "")) & "'"
+                        strSql = strSql & ",J100407 = '" & SqlLiteralText(If(w_j1003_07.Trim() <> "", Mid(w_j1003_07, 5, 2), "")) & "'"
 
                         If nenka.Trim() <> "" And w_j1003_07.Trim() <> "" Then
                             strSql = strSql & ",J104007 = '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & NendoWork & "' AND 区分=2 AND CD='" & SqlLiteralText(w_j1003_07.Trim()) & "'")) & "'"
@@ -176,9 +176,9 @@ Partial Public Class FPDCLASSjH30
                         strSql = strSql & ",J104507 = " & Val(JISYFDW2(37, k))
 
                         strSql = strSql & ",J100108 = '" & SqlLiteralText(JISYFDW2(38, k)) & "'"
-                        strSql = strSql & ",J100208 = '" & SqlLiteralText(If(w_j1003_08.Trim() <> "", w_j1003_08.Substring(0, 2), "")) & "'"
-                        strSql = strSql & ",J100308 = '" & SqlLiteralText(If(w_j1003_08.Trim() <> "", w_j1003_08.Substring(2, 2), "")) & "'"
-                        strSql = strSql & ",J100408 = '" & SqlLiteralText(If(w_j1003_08.Trim() <> "", w_j1003_08.Substring(4, 2), "")) & "'"
+                        strSql = strSql & ",J100208 = '" & SqlLiteralText(If(w_j1003_08.Trim() <> "", Mid(w_j1003_08, 1, 2), "")) & "'"
+                        strSql = strSql & ",J100308 = '" & SqlLiteralText(If(w_j1003_08.Trim() <> "", Mid(w_j1003_08, 3, 2), "")) & "'"
+                        strSql = strSql & ",J100408 = '" & SqlLiteralText(If(w_j1003_08.Trim() <> "", Mid(w_j1003_08, 5, 2), "")) & "'"
 
                         If nenka.Trim() <> "" And w_j1003_08.Trim() <> "" Then
                             strSql = strSql & ",J104008 = '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & NendoWork & "' AND 区分=2 AND CD='" & SqlLiteralText(w_j1003_08.Trim()) & "'")) & "'"
@@ -190,9 +190,9 @@ Partial Public Class FPDCLASSjH30
                         strSql = strSql & ",J104508 = " & Val(JISYFDW2(41, k))
 
                         strSql = strSql & ",J100109 = '" & SqlLiteralText(JISYFDW2(42, k)) & "'"
-                        strSql = strSql & ",J100209 = '" & SqlLiteralText(If(w_j1003_09.Trim() <> "", w_j1003_09.Substring(0, 2), "")) & "'"
-                        strSql = strSql & ",J100309 = '" & SqlLiteralText(If(w_j1003_09.Trim() <> "", w_j1003_09.Substring(2, 2), "")) & "'"
-                        strSql = strSql & ",J100409 = '" & SqlLiteralText(If(w_j1003_09.Trim() <> "", w_j1003_09.Substring(4, 2), "")) & "'"
+                        strSql = strSql & ",J100209 = '" & SqlLiteralText(If(w_j1003_09.Trim() <> "", Mid(w_j1003_09, 1, 2), "")) & "'"
+                        strSql = strSql & ",J100309 = '" & SqlLiteralText(If(w_j1003_09.Trim() <> "", Mid(w_j1003_09, 3, 2), "")) & "'"
+                        strSql = strSql & ",J100409 = '" & SqlLiteralText(If(w_j1003_09.Trim() <> "", Mid(w_j1003_09, 5, 2), "")) & "'"
 
                         If nenka.Trim() <> "" And w_j1003_09.Trim() <> "" Then
                             strSql = strSql & ",J104009 = '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & NendoWork & "' AND 区分=2 AND CD='" & SqlLiteralText(w_j1003_09.Trim()) & "'")) & "'"
@@ -212,9 +212,9 @@ Partial Public Class FPDCLASSjH30
                         strSql = strSql & ",J2021 = " & Val(t20(0))
                         strSql = strSql & ",J2031 = " & Val(t20(1))
                         strSql = strSql & ",J200101 = '" & SqlLiteralText(t20(2)) & "'"
-                        strSql = strSql & ",J200201 = '" & SqlLiteralText(If(w_j2003_01.Trim() <> "", w_j2003_01.Substring(0, 2), "")) & "'"
-                        strSql = strSql & ",J200301 = '" & SqlLiteralText(If(w_j2003_01.Trim() <> "", w_j2003_01.Substring(2, 2), "")) & "'"
-                        strSql = strSql & ",J200401 = '" & SqlLiteralText(If(w_j2003_01.Trim() <> "", w_j2003_01.Substring(4, 2), "")) & "'"
+                        strSql = strSql & ",J200201 = '" & SqlLiteralText(If(w_j2003_01.Trim() <> "", Mid(w_j2003_01, 1, 2), "")) & "'"
+                        strSql = strSql & ",J200301 = '" & SqlLiteralText(If(w_j2003_01.Trim() <> "", Mid(w_j2003_01, 3, 2), "")) & "'"
+                        strSql = strSql & ",J200401 = '" & SqlLiteralText(If(w_j2003_01.Trim() <> "", Mid(w_j2003_01, 5, 2), "")) & "'"
 
                         If nenka.Trim() <> "" And w_j2003_01.Trim() <> "" Then
                             strSql = strSql & ",J204001 = '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & NendoWork & "' AND 区分=2 AND CD='" & SqlLiteralText(w_j2003_01.Trim()) & "'")) & "'"
@@ -226,9 +226,9 @@ Partial Public Class FPDCLASSjH30
                         strSql = strSql & ",J204501 = " & Val(t20(5))
 
                         strSql = strSql & ",J200102 = '" & SqlLiteralText(t20(6)) & "'"
-                        strSql = strSql & ",J200202 = '" & SqlLiteralText(If(w_j2003_02.Trim() <> "", w_j2003_02.Substring(0, 2), "")) & "'"
-                        strSql = strSql & ",J200302 = '" & SqlLiteralText(If(w_j2003_02.Trim() <> "", w_j2003_02.Substring(2, 2), "")) & "'"
-                        strSql = strSql & ",J200402 = '" & SqlLiteralText(If(w_j2003_02.Trim() <> "", w_j2003_02.Substring(4, 2), "")) & "'"
+                        strSql = strSql & ",J200202 = '" & SqlLiteralText(If(w_j2003_02.Trim() <> "", Mid(w_j2003_02, 1, 2), "")) & "'"
+                        strSql = strSql & ",J200302 = '" & SqlLiteralText(If(w_j2003_02.Trim() <> "", Mid(w_j2003_02, 3, 2), "")) & "'"
+                        strSql = strSql & ",J200402 = '" & SqlLiteralText(If(w_j2003_02.Trim() <> "", Mid(w_j2003_02, 5, 2), "")) & "'"
 
                         If nenka.Trim() <> "" And w_j2003_02.Trim() <> "" Then
                             strSql = strSql & ",J204002 = '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & NendoWork & "' AND 区分=2 AND CD='" & SqlLiteralText(w_j2003_02.Trim()) & "'")) & "'"
@@ -240,9 +240,9 @@ Partial Public Class FPDCLASSjH30
                         strSql = strSql & ",J204502 = " & Val(t20(9))
 
                         strSql = strSql & ",J200103 = '" & SqlLiteralText(t20(10)) & "'"
-                        strSql = strSql & ",J200203 = '" & SqlLiteralText(If(w_j2003_03.Trim() <> "", w_j2003_03.Substring(0, 2), "")) & "'"
-                        strSql = strSql & ",J200303 = '" & SqlLiteralText(If(w_j2003_03.Trim() <> "", w_j2003_03.Substring(2, 2), "")) & "'"
-                        strSql = strSql & ",J200403 = '" & SqlLiteralText(If(w_j2003_03.Trim() <> "", w_j2003_03.Substring(4, 2), "")) & "'"
+                        strSql = strSql & ",J200203 = '" & SqlLiteralText(If(w_j2003_03.Trim() <> "", Mid(w_j2003_03, 1, 2), "")) & "'"
+                        strSql = strSql & ",J200303 = '" & SqlLiteralText(If(w_j2003_03.Trim() <> "", Mid(w_j2003_03, 3, 2), "")) & "'"
+                        strSql = strSql & ",J200403 = '" & SqlLiteralText(If(w_j2003_03.Trim() <> "", Mid(w_j2003_03, 5, 2), "")) & "'"
 
                         If nenka.Trim() <> "" And w_j2003_03.Trim() <> "" Then
                             strSql = strSql & ",J204003 = '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & NendoWork & "' AND 区分=2 AND CD='" & SqlLiteralText(w_j2003_03.Trim()) & "'")) & "'"
@@ -254,9 +254,9 @@ Partial Public Class FPDCLASSjH30
                         strSql = strSql & ",J204503 = " & Val(t20(13))
 
                         strSql = strSql & ",J200104 = '" & SqlLiteralText(t20(14)) & "'"
-                        strSql = strSql & ",J200204 = '" & SqlLiteralText(If(w_j2003_04.Trim() <> "", w_j2003_04.Substring(0, 2), "")) & "'"
-                        strSql = strSql & ",J200304 = '" & SqlLiteralText(If(w_j2003_04.Trim() <> "", w_j2003_04.Substring(2, 2), "")) & "'"
-                        strSql = strSql & ",J200404 = '" & SqlLiteralText(If(w_j2003_04.Trim() <> "", w_j2003_04.Substring(4, 2), "")) & "'"
+                        strSql = strSql & ",J200204 = '" & SqlLiteralText(If(w_j2003_04.Trim() <> "", Mid(w_j2003_04, 1, 2), "")) & "'"
+                        strSql = strSql & ",J200304 = '" & SqlLiteralText(If(w_j2003_04.Trim() <> "", Mid(w_j2003_04, 3, 2), "")) & "'"
+                        strSql = strSql & ",J200404 = '" & SqlLiteralText(If(w_j2003_04.Trim() <> "", Mid(w_j2003_04, 5, 2), "")) & "'"
 
                         If nenka.Trim() <> "" And w_j2003_04.Trim() <> "" Then
                             strSql = strSql & ",J204004 = '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & NendoWork & "' AND 区分=2 AND CD='" & SqlLiteralText(w_j2003_04.Trim()) & "'")) & "'"
@@ -268,9 +268,9 @@ Partial Public Class FPDCLASSjH30
                         strSql = strSql & ",J204504 = " & Val(t20(17))
 
                         strSql = strSql & ",J200105 = '" & SqlLiteralText(t20(18)) & "'"
-                        strSql = strSql & ",J200205 = '" & SqlLiteralText(If(w_j2003_05.Trim() <> "", w_j2003_05.Substring(0, 2), "")) & "'"
-                        strSql = strSql & ",J200305 = '" & SqlLiteralText(If(w_j2003_05.Trim() <> "", w_j2003_05.Substring(2, 2), "")) & "'"
-                        strSql = strSql & ",J200405 = '" & SqlLiteralText(If(w_j2003_05.Trim() <> "", w_j2003_05.Substring(4, 2), "")) & "'"
+                        strSql = strSql & ",J200205 = '" & SqlLiteralText(If(w_j2003_05.Trim() <> "", Mid(w_j2003_05, 1, 2), "")) & "'"
+                        strSql = strSql & ",J200305 = '" & SqlLiteralText(If(w_j2003_05.Trim() <> "", Mid(w_j2003_05, 3, 2), "")) & "'"
+                        strSql = strSql & ",J200405 = '" & SqlLiteralText(If(w_j2003_05.Trim() <> "", Mid(w_j2003_05, 5, 2), "")) & "'"
 
                         If nenka.Trim() <> "" And w_j2003_05.Trim() <> "" Then
                             strSql = strSql & ",J204005 = '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & NendoWork & "' AND 区分=2 AND CD='" & SqlLiteralText(w_j2003_05.Trim()) & "'")) & "'"
@@ -282,9 +282,9 @@ Partial Public Class FPDCLASSjH30
                         strSql = strSql & ",J204505 = " & Val(t20(21))
 
                         strSql = strSql & ",J200106 = '" & SqlLiteralText(t20(22)) & "'"
-                        strSql = strSql & ",J200206 = '" & SqlLiteralText(If(w_j2003_06.Trim() <> "", w_j2003_06.Substring(0, 2), "")) & "'"
-                        strSql = strSql & ",J200306 = '" & SqlLiteralText(If(w_j2003_06.Trim() <> "", w_j2003_06.Substring(2, 2), "")) & "'"
-                        strSql = strSql & ",J200406 = '" & SqlLiteralText(If(w_j2003_06.Trim() <> "", w_j2003_06.Substring(4, 2), "")) & "'"
+                        strSql = strSql & ",J200206 = '" & SqlLiteralText(If(w_j2003_06.Trim() <> "", Mid(w_j2003_06, 1, 2), "")) & "'"
+                        strSql = strSql & ",J200306 = '" & SqlLiteralText(If(w_j2003_06.Trim() <> "", Mid(w_j2003_06, 3, 2), "")) & "'"
+                        strSql = strSql & ",J200406 = '" & SqlLiteralText(If(w_j2003_06.Trim() <> "", Mid(w_j2003_06, 5, 2), "")) & "'"
 
                         If nenka.Trim() <> "" And w_j2003_06.Trim() <> "" Then
                             strSql = strSql & ",J204006 = '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & NendoWork & "' AND 区分=2 AND CD='" & SqlLiteralText(w_j2003_06.Trim()) & "'")) & "'"
@@ -296,9 +296,9 @@ Partial Public Class FPDCLASSjH30
                         strSql = strSql & ",J204506 = " & Val(t20(25))
 
                         strSql = strSql & ",J200107 = '" & SqlLiteralText(t20(26)) & "'"
-                        strSql = strSql & ",J200207 = '" & SqlLiteralText(If(w_j2003_07.Trim() <> "", w_j2003_07.Substring(0, 2), "")) & "'"
-                        strSql = strSql & ",J200307 = '" & SqlLiteralText(If(w_j2003_07.Trim() <> "", w_j2003_07.Substring(2, 2), "")) & "'"
-                        strSql = strSql & ",J200407 = '" & SqlLiteralText(If(w_j2003_07.Trim() <> "", w_j2003_07.Substring(4, 2), "")) & "'"
+                        strSql = strSql & ",J200207 = '" & SqlLiteralText(If(w_j2003_07.Trim() <> "", Mid(w_j2003_07, 1, 2), "")) & "'"
+                        strSql = strSql & ",J200307 = '" & SqlLiteralText(If(w_j2003_07.Trim() <> "", Mid(w_j2003_07, 3, 2), "")) & "'"
+                        strSql = strSql & ",J200407 = '" & SqlLiteralText(If(w_j2003_07.Trim() <> "", Mid(w_j2003_07, 5, 2), "")) & "'"
 
                         If nenka.Trim() <> "" And w_j2003_07.Trim() <> "" Then
                             strSql = strSql & ",J204007 = '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & NendoWork & "' AND 区分=2 AND CD='" & SqlLiteralText(w_j2003_07.Trim()) & "'")) & "'"
@@ -310,9 +310,9 @@ Partial Public Class FPDCLASSjH30
                         strSql = strSql & ",J204507 = " & Val(t20(29))
 
                         strSql = strSql & ",J200108 = '" & SqlLiteralText(t20(30)) & "'"
-                        strSql = strSql & ",J200208 = '" & SqlLiteralText(If(w_j2003_08.Trim() <> "", w_j2003_08.Substring(0, 2), "")) & "'"
-                        strSql = strSql & ",J200308 = '" & SqlLiteralText(If(w_j2003_08.Trim() <> "", w_j2003_08.Substring(2, 2), "")) & "'"
-                        strSql = strSql & ",J200408 = '" & SqlLiteralText(If(w_j2003_08.Trim() <> "", w_j2003_08.Substring(4, 2), "")) & "'"
+                        strSql = strSql & ",J200208 = '" & SqlLiteralText(If(w_j2003_08.Trim() <> "", Mid(w_j2003_08, 1, 2), "")) & "'"
+                        strSql = strSql & ",J200308 = '" & SqlLiteralText(If(w_j2003_08.Trim() <> "", Mid(w_j2003_08, 3, 2), "")) & "'"
+                        strSql = strSql & ",J200408 = '" & SqlLiteralText(If(w_j2003_08.Trim() <> "", Mid(w_j2003_08, 5, 2), "")) & "'"
 
                         If nenka.Trim() <> "" And w_j2003_08.Trim() <> "" Then
                             strSql = strSql & ",J204008 = '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & NendoWork & "' AND 区分=2 AND CD='" & SqlLiteralText(w_j2003_08.Trim()) & "'")) & "'"
@@ -324,9 +324,9 @@ Partial Public Class FPDCLASSjH30
                         strSql = strSql & ",J204508 = " & Val(t20(33))
 
                         strSql = strSql & ",J200109 = '" & SqlLiteralText(t20(34)) & "'"
-                        strSql = strSql & ",J200209 = '" & SqlLiteralText(If(w_j2003_09.Trim() <> "", w_j2003_09.Substring(0, 2), "")) & "'"
-                        strSql = strSql & ",J200309 = '" & SqlLiteralText(If(w_j2003_09.Trim() <> "", w_j2003_09.Substring(2, 2), "")) & "'"
-                        strSql = strSql & ",J200409 = '" & SqlLiteralText(If(w_j2003_09.Trim() <> "", w_j2003_09.Substring(4, 2), "")) & "'"
+                        strSql = strSql & ",J200209 = '" & SqlLiteralText(If(w_j2003_09.Trim() <> "", Mid(w_j2003_09, 1, 2), "")) & "'"
+                        strSql = strSql & ",J200309 = '" & SqlLiteralText(If(w_j2003_09.Trim() <> "", Mid(w_j2003_09, 3, 2), "")) & "'"
+                        strSql = strSql & ",J200409 = '" & SqlLiteralText(If(w_j2003_09.Trim() <> "", Mid(w_j2003_09, 5, 2), "")) & "'"
 
                         If nenka.Trim() <> "" And w_j2003_09.Trim() <> "" Then
                             strSql = strSql & ",J204009 = '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & NendoWork & "' AND 区分=2 AND CD='" & SqlLiteralText(w_j2003_09.Trim()) & "'")) & "'"
@@ -733,9 +733,9 @@ Partial Public Class FPDCLASSjH30
                             strSql = strSql & "," & Val(JISYFDW2(8, k))
                             strSql = strSql & "," & Val(JISYFDW2(9, k))
                             strSql = strSql & ", '" & SqlLiteralText(JISYFDW2(10, k)) & "'"
-                            strSql = strSql & ",'" & SqlLiteralText(If(w_j1003_01.Trim() <> "", w_j1003_01.Substring(0, 2), "")) & "'"
-                            strSql = strSql & ",'" & SqlLiteralText(If(w_j1003_01.Trim() <> "", w_j1003_01.Substring(2, 2), "")) & "'"
-                            strSql = strSql & ",'" & SqlLiteralText(If(w_j1003_01.Trim() <> "", w_j1003_01.Substring(4, 2), "")) & "'"
+                            strSql = strSql & ",'" & SqlLiteralText(If(w_j1003_01.Trim() <> "", Mid(w_j1003_01, 1, 2), "")) & "'"
+                            strSql = strSql & ",'" & SqlLiteralText(If(w_j1003_01.Trim() <> "", Mid(w_j1003_01, 3, 2), "")) & "'"
+                            strSql = strSql & ",'" & SqlLiteralText(If(w_j1003_01.Trim() <> "", Mid(w_j1003_01, 5, 2), "")) & "'"
 
                             If nenka.Trim() <> "" And w_j1003_01.Trim() <> "" Then
                                 strSql = strSql & ", '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & NendoWork & "' AND 区分=2 AND CD='" & SqlLiteralText(w_j1003_01.Trim()) & "'")) & "'"
@@ -746,9 +746,9 @@ Partial Public Class FPDCLASSjH30
                             strSql = strSql & "," & Val(JISYFDW2(12, k)) / 100000
                             strSql = strSql & "," & Val(JISYFDW2(13, k))
                             strSql = strSql & ", '" & SqlLiteralText(JISYFDW2(14, k)) & "'"
-                            strSql = strSql & ",'" & SqlLiteralText(If(w_j1003_02.Trim() <> "", w_j1003_02.Substring(0, 2), "")) & "'"
-                            strSql = strSql & ",'" & SqlLiteralText(If(w_j1003_02.Trim() <> "", w_j1003_02.Substring(2, 2), "")) & "'"
-                            strSql = strSql & ",'" & SqlLiteralText(If(w_j1003_02.Trim() <> "", w_j1003_02.Substring(4, 2), "")) & "'"
+                            strSql = strSql & ",'" & SqlLiteralText(If(w_j1003_02.Trim() <> "", Mid(w_j1003_02, 1, 2), "")) & "'"
+                            strSql = strSql & ",'" & SqlLiteralText(If(w_j1003_02.Trim() <> "", Mid(w_j1003_02, 3, 2), "")) & "'"
+                            strSql = strSql & ",'" & SqlLiteralText(If(w_j1003_02.Trim() <> "", Mid(w_j1003_02, 5, 2), "")) & "'"
 
                             If nenka.Trim() <> "" And w_j1003_02.Trim() <> "" Then
                                 strSql = strSql & ", '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & NendoWork & "' AND 区分=2 AND CD='" & SqlLiteralText(w_j1003_02.Trim()) & "'")) & "'"
@@ -759,9 +759,9 @@ Partial Public Class FPDCLASSjH30
                             strSql = strSql & "," & Val(JISYFDW2(16, k)) / 100000
                             strSql = strSql & "," & Val(JISYFDW2(17, k))
                             strSql = strSql & ", '" & SqlLiteralText(JISYFDW2(18, k)) & "'"
-                            strSql = strSql & ",'" & SqlLiteralText(If(w_j1003_03.Trim() <> "", w_j1003_03.Substring(0, 2), "")) & "'"
-                            strSql = strSql & ",'" & SqlLiteralText(If(w_j1003_03.Trim() <> "", w_j1003_03.Substring(2, 2), "")) & "'"
-                            strSql = strSql & ",'" & SqlLiteralText(If(w_j1003_03.Trim() <> "", w_j1003_03.Substring(4, 2), "")) & "'"
+                            strSql = strSql & ",'" & SqlLiteralText(If(w_j1003_03.Trim() <> "", Mid(w_j1003_03, 1, 2), "")) & "'"
+                            strSql = strSql & ",'" & SqlLiteralText(If(w_j1003_03.Trim() <> "", Mid(w_j1003_03, 3, 2), "")) & "'"
+                            strSql = strSql & ",'" & SqlLiteralText(If(w_j1003_03.Trim() <> "", Mid(w_j1003_03, 5, 2), "")) & "'"
 
                             If nenka.Trim() <> "" And w_j1003_03.Trim() <> "" Then
                                 strSql = strSql & ", '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & NendoWork & "' AND 区分=2 AND CD='" & SqlLiteralText(w_j1003_03.Trim()) & "'")) & "'"
@@ -772,9 +772,9 @@ Partial Public Class FPDCLASSjH30
                             strSql = strSql & "," & Val(JISYFDW2(20, k)) / 100000
                             strSql = strSql & "," & Val(JISYFDW2(21, k))
                             strSql = strSql & ", '" & SqlLiteralText(JISYFDW2(22, k)) & "'"
-                            strSql = strSql & ",'" & SqlLiteralText(If(w_j1003_04.Trim() <> "", w_j1003_04.Substring(0, 2), "")) & "'"
-                            strSql = strSql & ",'" & SqlLiteralText(If(w_j1003_04.Trim() <> "", w_j1003_04.Substring(2, 2), "")) & "'"
-                            strSql = strSql & ",'" & SqlLiteralText(If(w_j1003_04.Trim() <> "", w_j1003_04.Substring(4, 2), "")) & "'"
+                            strSql = strSql & ",'" & SqlLiteralText(If(w_j1003_04.Trim() <> "", Mid(w_j1003_04, 1, 2), "")) & "'"
+                            strSql = strSql & ",'" & SqlLiteralText(If(w_j1003_04.Trim() <> "", Mid(w_j1003_04, 3, 2), "")) & "'"
+                            strSql = strSql & ",'" & SqlLiteralText(If(w_j1003_04.Trim() <> "", Mid(w_j1003_04, 5, 2), "")) & "'"
 
                             If nenka.Trim() <> "" And w_j1003_04.Trim() <> "" Then
                                 strSql = strSql & ", '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & NendoWork & "' AND 区分=2 AND CD='" & SqlLiteralText(w_j1003_04.Trim()) & "'")) & "'"
@@ -785,9 +785,9 @@ Partial Public Class FPDCLASSjH30
                             strSql = strSql & "," & Val(JISYFDW2(24, k)) / 100000
                             strSql = strSql & "," & Val(JISYFDW2(25, k))
                             strSql = strSql & ", '" & SqlLiteralText(JISYFDW2(26, k)) & "'"
-                            strSql = strSql & ",'" & SqlLiteralText(If(w_j1003_05.Trim() <> "", w_j1003_05.Substring(0, 2), "")) & "'"
-                            strSql = strSql & ",'" & SqlLiteralText(If(w_j1003_05.Trim() <> "", w_j1003_05.Substring(2, 2), "")) & "'"
-                            strSql = strSql & ",'" & SqlLiteralText(If(w_j1003_05.Trim() <> "", w_j1003_05.Substring(4, 2), "")) & "'"
+                            strSql = strSql & ",'" & SqlLiteralText(If(w_j1003_05.Trim() <> "", Mid(w_j1003_05, 1, 2), "")) & "'"
+                            strSql = strSql & ",'" & SqlLiteralText(If(w_j1003_05.Trim() <> "", Mid(w_j1003_05, 3, 2), "")) & "'"
+                            strSql = strSql & ",'" & SqlLiteralText(If(w_j1003_05.Trim() <> "", Mid(w_j1003_05, 5, 2), "")) & "'"
 
                             If nenka.Trim() <> "" And w_j1003_05.Trim() <> "" Then
                                 strSql = strSql & ", '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & NendoWork & "' AND 区分=2 AND CD='" & SqlLiteralText(w_j1003_05.Trim()) & "'")) & "'"
@@ -798,9 +798,9 @@ Partial Public Class FPDCLASSjH30
                             strSql = strSql & "," & Val(JISYFDW2(28, k)) / 100000
                             strSql = strSql & "," & Val(JISYFDW2(29, k))
                             strSql = strSql & ", '" & SqlLiteralText(JISYFDW2(30, k)) & "'"
-                            strSql = strSql & ",'" & SqlLiteralText(If(w_j1003_06.Trim() <> "", w_j1003_06.Substring(0, 2), "")) & "'"
-                            strSql = strSql & ",'" & SqlLiteralText(If(w_j1003_06.Trim() <> "", w_j1003_06.Substring(2, 2), "")) & "'"
-                            strSql = strSql & ",'" & SqlLiteralText(If(w_j1003_06.Trim() <> "", w_j1003_06.Substring(4, 2), "")) & "'"
+                            strSql = strSql & ",'" & SqlLiteralText(If(w_j1003_06.Trim() <> "", Mid(w_j1003_06, 1, 2), "")) & "'"
+                            strSql = strSql & ",'" & SqlLiteralText(If(w_j1003_06.Trim() <> "", Mid(w_j1003_06, 3, 2), "")) & "'"
+                            strSql = strSql & ",'" & SqlLiteralText(If(w_j1003_06.Trim() <> "", Mid(w_j1003_06, 5, 2), "")) & "'"
 
                             If nenka.Trim() <> "" And w_j1003_06.Trim() <> "" Then
                                 strSql = strSql & ", '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & NendoWork & "' AND 区分=2 AND CD='" & SqlLiteralText(w_j1003_06.Trim()) & "'")) & "'"
@@ -811,9 +811,9 @@ Partial Public Class FPDCLASSjH30
                             strSql = strSql & "," & Val(JISYFDW2(32, k)) / 100000
                             strSql = strSql & "," & Val(JISYFDW2(33, k))
                             strSql = strSql & ", '" & SqlLiteralText(JISYFDW2(34, k)) & "'"
-                            strSql = strSql & ",'" & SqlLiteralText(If(w_j1003_07.Trim() <> "", w_j1003_07.Substring(0, 2), "")) & "'"
-                            strSql = strSql & ",'" & SqlLiteralText(If(w_j1003_07.Trim() <> "", w_j1003_07.Substring(2, 2), "")) & "'"
-                            strSql = strSql & ",'" & SqlLiteralText(If(w_j1003_07.Trim() <> "", w_j1003_07.Substring(4, 2), "")) & "'"
+                            strSql = strSql & ",'" & SqlLiteralText(If(w_j1003_07.Trim() <> "", Mid(w_j1003_07, 1, 2), "")) & "'"
+                            strSql = strSql & ",'" & SqlLiteralText(If(w_j1003_07.Trim() <> "", Mid(w_j1003_07, 3, 2), "")) & "'"
+                            strSql = strSql & ",'" & SqlLiteralText(If(w_j1003_07.Trim() <> "", Mid(w_j1003_07, 5, 2), "")) & "'"
 
                             If nenka.Trim() <> "" And w_j1003_07.Trim() <> "" Then
                                 strSql = strSql & ", '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & NendoWork & "' AND 区分=2 AND CD='" & SqlLiteralText(w_j1003_07.Trim()) & "'")) & "'"
@@ -824,9 +824,9 @@ Partial Public Class FPDCLASSjH30
                             strSql = strSql & "," & Val(JISYFDW2(36, k)) / 100000
                             strSql = strSql & "," & Val(JISYFDW2(37, k))
                             strSql = strSql & ", '" & SqlLiteralText(JISYFDW2(38, k)) & "'"
-                            strSql = strSql & ",'" & SqlLiteralText(If(w_j1003_08.Trim() <> "", w_j1003_08.Substring(0, 2), "")) & "'"
-                            strSql = strSql & ",'" & SqlLiteralText(If(w_j1003_08.Trim() <> "", w_j1003_08.Substring(2, 2), "")) & "'"
-                            strSql = strSql & ",'" & SqlLiteralText(If(w_j1003_08.Trim() <> "", w_j1003_08.Substring(4, 2), "")) & "'"
+                            strSql = strSql & ",'" & SqlLiteralText(If(w_j1003_08.Trim() <> "", Mid(w_j1003_08, 1, 2), "")) & "'"
+                            strSql = strSql & ",'" & SqlLiteralText(If(w_j1003_08.Trim() <> "", Mid(w_j1003_08, 3, 2), "")) & "'"
+                            strSql = strSql & ",'" & SqlLiteralText(If(w_j1003_08.Trim() <> "", Mid(w_j1003_08, 5, 2), "")) & "'"
 
                             If nenka.Trim() <> "" And w_j1003_08.Trim() <> "" Then
                                 strSql = strSql & ", '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & NendoWork & "' AND 区分=2 AND CD='" & SqlLiteralText(w_j1003_08.Trim()) & "'")) & "'"
@@ -837,9 +837,9 @@ Partial Public Class FPDCLASSjH30
                             strSql = strSql & "," & Val(JISYFDW2(40, k)) / 100000
                             strSql = strSql & "," & Val(JISYFDW2(41, k))
                             strSql = strSql & ", '" & SqlLiteralText(JISYFDW2(42, k)) & "'"
-                            strSql = strSql & ",'" & SqlLiteralText(If(w_j1003_09.Trim() <> "", w_j1003_09.Substring(0, 2), "")) & "'"
-                            strSql = strSql & ",'" & SqlLiteralText(If(w_j1003_09.Trim() <> "", w_j1003_09.Substring(2, 2), "")) & "'"
-                            strSql = strSql & ",'" & SqlLiteralText(If(w_j1003_09.Trim() <> "", w_j1003_09.Substring(4, 2), "")) & "'"
+                            strSql = strSql & ",'" & SqlLiteralText(If(w_j1003_09.Trim() <> "", Mid(w_j1003_09, 1, 2), "")) & "'"
+                            strSql = strSql & ",'" & SqlLiteralText(If(w_j1003_09.Trim() <> "", Mid(w_j1003_09, 3, 2), "")) & "'"
+                            strSql = strSql & ",'" & SqlLiteralText(If(w_j1003_09.Trim() <> "", Mid(w_j1003_09, 5, 2), "")) & "'"
 
                             If nenka.Trim() <> "" And w_j1003_09.Trim() <> "" Then
                                 strSql = strSql & ", '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & NendoWork & "' AND 区分=2 AND CD='" & SqlLiteralText(w_j1003_09.Trim()) & "'")) & "'"
@@ -858,9 +858,9 @@ Partial Public Class FPDCLASSjH30
                             strSql = strSql & "," & Val(t20(0))
                             strSql = strSql & "," & Val(t20(1))
                             strSql = strSql & ", '" & SqlLiteralText(t20(2)) & "'"
-                            strSql = strSql & ",'" & SqlLiteralText(If(w_j2003_01.Trim() <> "", w_j2003_01.Substring(0, 2), "")) & "'"
-                            strSql = strSql & ",'" & SqlLiteralText(If(w_j2003_01.Trim() <> "", w_j2003_01.Substring(2, 2), "")) & "'"
-                            strSql = strSql & ",'" & SqlLiteralText(If(w_j2003_01.Trim() <> "", w_j2003_01.Substring(4, 2), "")) & "'"
+                            strSql = strSql & ",'" & SqlLiteralText(If(w_j2003_01.Trim() <> "", Mid(w_j2003_01, 1, 2), "")) & "'"
+                            strSql = strSql & ",'" & SqlLiteralText(If(w_j2003_01.Trim() <> "", Mid(w_j2003_01, 3, 2), "")) & "'"
+                            strSql = strSql & ",'" & SqlLiteralText(If(w_j2003_01.Trim() <> "", Mid(w_j2003_01, 5, 2), "")) & "'"
 
                             If nenka.Trim() <> "" And w_j2003_01.Trim() <> "" Then
                                 strSql = strSql & ", '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & NendoWork & "' AND 区分=2 AND CD='" & SqlLiteralText(w_j2003_01.Trim()) & "'")) & "'"
@@ -871,9 +871,9 @@ Partial Public Class FPDCLASSjH30
                             strSql = strSql & "," & Val(t20(4)) / 100000
                             strSql = strSql & "," & Val(t20(5))
                             strSql = strSql & ", '" & SqlLiteralText(t20(6)) & "'"
-                            strSql = strSql & ",'" & SqlLiteralText(If(w_j2003_02.Trim() <> "", w_j2003_02.Substring(0, 2), "")) & "'"
-                            strSql = strSql & ",'" & SqlLiteralText(If(w_j2003_02.Trim() <> "", w_j2003_02.Substring(2, 2), "")) & "'"
-                            strSql = strSql & ",'" & SqlLiteralText(If(w_j2003_02.Trim() <> "", w_j2003_02.Substring(4, 2), "")) & "'"
+                            strSql = strSql & ",'" & SqlLiteralText(If(w_j2003_02.Trim() <> "", Mid(w_j2003_02, 1, 2), "")) & "'"
+                            strSql = strSql & ",'" & SqlLiteralText(If(w_j2003_02.Trim() <> "", Mid(w_j2003_02, 3, 2), "")) & "'"
+                            strSql = strSql & ",'" & SqlLiteralText(If(w_j2003_02.Trim() <> "", Mid(w_j2003_02, 5, 2), "")) & "'"
 
                             If nenka.Trim() <> "" And w_j2003_02.Trim() <> "" Then
                                 strSql = strSql & ", '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & NendoWork & "' AND 区分=2 AND CD='" & SqlLiteralText(w_j2003_02.Trim()) & "'")) & "'"
@@ -884,9 +884,9 @@ Partial Public Class FPDCLASSjH30
                             strSql = strSql & "," & Val(t20(8)) / 100000
                             strSql = strSql & "," & Val(t20(9))
                             strSql = strSql & ", '" & SqlLiteralText(t20(10)) & "'"
-                            strSql = strSql & ",'" & SqlLiteralText(If(w_j2003_03.Trim() <> "", w_j2003_03.Substring(0, 2), "")) & "'"
-                            strSql = strSql & ",'" & SqlLiteralText(If(w_j2003_03.Trim() <> "", w_j2003_03.Substring(2, 2), "")) & "'"
-                            strSql = strSql & ",'" & SqlLiteralText(If(w_j2003_03.Trim() <> "", w_j2003_03.Substring(4, 2), "")) & "'"
+                            strSql = strSql & ",'" & SqlLiteralText(If(w_j2003_03.Trim() <> "", Mid(w_j2003_03, 1, 2), "")) & "'"
+                            strSql = strSql & ",'" & SqlLiteralText(If(w_j2003_03.Trim() <> "", Mid(w_j2003_03, 3, 2), "")) & "'"
+                            strSql = strSql & ",'" & SqlLiteralText(If(w_j2003_03.Trim() <> "", Mid(w_j2003_03, 5, 2), "")) & "'"
 
                             If nenka.Trim() <> "" And w_j2003_03.Trim() <> "" Then
                                 strSql = strSql & ", '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & NendoWork & "' AND 区分=2 AND CD='" & SqlLiteralText(w_j2003_03.Trim()) & "'")) & "'"
@@ -897,9 +897,9 @@ Partial Public Class FPDCLASSjH30
                             strSql = strSql & "," & Val(t20(12)) / 100000
                             strSql = strSql & "," & Val(t20(13))
                             strSql = strSql & ", '" & SqlLiteralText(t20(14)) & "'"
-                            strSql = strSql & ",'" & SqlLiteralText(If(w_j2003_04.Trim() <> "", w_j2003_04.Substring(0, 2), "")) & "'"
-                            strSql = strSql & ",'" & SqlLiteralText(If(w_j2003_04.Trim() <> "", w_j2003_04.Substring(2, 2), "")) & "'"
-                            strSql = strSql & ",'" & SqlLiteralText(If(w_j2003_04.Trim() <> "", w_j2003_04.Substring(4, 2), "")) & "'"
+                            strSql = strSql & ",'" & SqlLiteralText(If(w_j2003_04.Trim() <> "", Mid(w_j2003_04, 1, 2), "")) & "'"
+                            strSql = strSql & ",'" & SqlLiteralText(If(w_j2003_04.Trim() <> "", Mid(w_j2003_04, 3, 2), "")) & "'"
+                            strSql = strSql & ",'" & SqlLiteralText(If(w_j2003_04.Trim() <> "", Mid(w_j2003_04, 5, 2), "")) & "'"
 
                             If nenka.Trim() <> "" And w_j2003_04.Trim() <> "" Then
                                 strSql = strSql & ", '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & NendoWork & "' AND 区分=2 AND CD='" & SqlLiteralText(w_j2003_04.Trim()) & "'")) & "'"
@@ -910,9 +910,9 @@ Partial Public Class FPDCLASSjH30
                             strSql = strSql & "," & Val(t20(16)) / 100000
                             strSql = strSql & "," & Val(t20(17))
                             strSql = strSql & ", '" & SqlLiteralText(t20(18)) & "'"
-                            strSql = strSql & ",'" & SqlLiteralText(If(w_j2003_05.Trim() <> "", w_j2003_05.Substring(0, 2), "")) & "'"
-                            strSql = strSql & ",'" & SqlLiteralText(If(w_j2003_05.Trim() <> "", w_j2003_05.Substring(2, 2), "")) & "'"
-                            strSql = strSql & ",'" & SqlLiteralText(If(w_j2003_05.Trim() <> "", w_j2003_05.Substring(4, 2), "")) & "'"
+                            strSql = strSql & ",'" & SqlLiteralText(If(w_j2003_05.Trim() <> "", Mid(w_j2003_05, 1, 2), "")) & "'"
+                            strSql = strSql & ",'" & SqlLiteralText(If(w_j2003_05.Trim() <> "", Mid(w_j2003_05, 3, 2), "")) & "'"
+                            strSql = strSql & ",'" & SqlLiteralText(If(w_j2003_05.Trim() <> "", Mid(w_j2003_05, 5, 2), "")) & "'"
 
                             If nenka.Trim() <> "" And w_j2003_05.Trim() <> "" Then
                                 strSql = strSql & ", '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & NendoWork & "' AND 区分=2 AND CD='" & SqlLiteralText(w_j2003_05.Trim()) & "'")) & "'"
@@ -923,9 +923,9 @@ Partial Public Class FPDCLASSjH30
                             strSql = strSql & "," & Val(t20(20)) / 100000
                             strSql = strSql & "," & Val(t20(21))
                             strSql = strSql & ", '" & SqlLiteralText(t20(22)) & "'"
-                            strSql = strSql & ",'" & SqlLiteralText(If(w_j2003_06.Trim() <> "", w_j2003_06.Substring(0, 2), "")) & "'"
-                            strSql = strSql & ",'" & SqlLiteralText(If(w_j2003_06.Trim() <> "", w_j2003_06.Substring(2, 2), "")) & "'"
-                            strSql = strSql & ",'" & SqlLiteralText(If(w_j2003_06.Trim() <> "", w_j2003_06.Substring(4, 2), "")) & "'"
+                            strSql = strSql & ",'" & SqlLiteralText(If(w_j2003_06.Trim() <> "", Mid(w_j2003_06, 1, 2), "")) & "'"
+                            strSql = strSql & ",'" & SqlLiteralText(If(w_j2003_06.Trim() <> "", Mid(w_j2003_06, 3, 2), "")) & "'"
+                            strSql = strSql & ",'" & SqlLiteralText(If(w_j2003_06.Trim() <> "", Mid(w_j2003_06, 5, 2), "")) & "'"
 
                             If nenka.Trim() <> "" And w_j2003_06.Trim() <> "" Then
                                 strSql = strSql & ", '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & NendoWork & "' AND 区分=2 AND CD='" & SqlLiteralText(w_j2003_06.Trim()) & "'")) & "'"
@@ -936,9 +936,9 @@ Partial Public Class FPDCLASSjH30
                             strSql = strSql & "," & Val(t20(24)) / 100000
                             strSql = strSql & "," & Val(t20(25))
                             strSql = strSql & ", '" & SqlLiteralText(t20(26)) & "'"
-                            strSql = strSql & ",'" & SqlLiteralText(If(w_j2003_07.Trim() <> "", w_j2003_07.Substring(0, 2), "")) & "'"
-                            strSql = strSql & ",'" & SqlLiteralText(If(w_j2003_07.Trim() <> "", w_j2003_07.Substring(2, 2), "")) & "'"
-                            strSql = strSql & ",'" & SqlLiteralText(If(w_j2003_07.Trim() <> "", w_j2003_07.Substring(4, 2), "")) & "'"
+                            strSql = strSql & ",'" & SqlLiteralText(If(w_j2003_07.Trim() <> "", Mid(w_j2003_07, 1, 2), "")) & "'"
+                            strSql = strSql & ",'" & SqlLiteralText(If(w_j2003_07.Trim() <> "", Mid(w_j2003_07, 3, 2), "")) & "'"
+                            strSql = strSql & ",'" & SqlLiteralText(If(w_j2003_07.Trim() <> "", Mid(w_j2003_07, 5, 2), "")) & "'"
 
                             If nenka.Trim() <> "" And w_j2003_07.Trim() <> "" Then
                                 strSql = strSql & ", '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & NendoWork & "' AND 区分=2 AND CD='" & SqlLiteralText(w_j2003_07.Trim()) & "'")) & "'"
@@ -949,9 +949,9 @@ Partial Public Class FPDCLASSjH30
                             strSql = strSql & "," & Val(t20(28)) / 100000
                             strSql = strSql & "," & Val(t20(29))
                             strSql = strSql & ", '" & SqlLiteralText(t20(30)) & "'"
-                            strSql = strSql & ",'" & SqlLiteralText(If(w_j2003_08.Trim() <> "", w_j2003_08.Substring(0, 2), "")) & "'"
-                            strSql = strSql & ",'" & SqlLiteralText(If(w_j2003_08.Trim() <> "", w_j2003_08.Substring(2, 2), "")) & "'"
-                            strSql = strSql & ",'" & SqlLiteralText(If(w_j2003_08.Trim() <> "", w_j2003_08.Substring(4, 2), "")) & "'"
+                            strSql = strSql & ",'" & SqlLiteralText(If(w_j2003_08.Trim() <> "", Mid(w_j2003_08, 1, 2), "")) & "'"
+                            strSql = strSql & ",'" & SqlLiteralText(If(w_j2003_08.Trim() <> "", Mid(w_j2003_08, 3, 2), "")) & "'"
+                            strSql = strSql & ",'" & SqlLiteralText(If(w_j2003_08.Trim() <> "", Mid(w_j2003_08, 5, 2), "")) & "'"
 
                             If nenka.Trim() <> "" And w_j2003_08.Trim() <> "" Then
                                 strSql = strSql & ", '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & NendoWork & "' AND 区分=2 AND CD='" & SqlLiteralText(w_j2003_08.Trim()) & "'")) & "'"
@@ -962,9 +962,9 @@ Partial Public Class FPDCLASSjH30
                             strSql = strSql & "," & Val(t20(32)) / 100000
                             strSql = strSql & "," & Val(t20(33))
                             strSql = strSql & ", '" & SqlLiteralText(t20(34)) & "'"
-                            strSql = strSql & ",'" & SqlLiteralText(If(w_j2003_09.Trim() <> "", w_j2003_09.Substring(0, 2), "")) & "'"
-                            strSql = strSql & ",'" & SqlLiteralText(If(w_j2003_09.Trim() <> "", w_j2003_09.Substring(2, 2), "")) & "'"
-                            strSql = strSql & ",'" & SqlLiteralText(If(w_j2003_09.Trim() <> "", w_j2003_09.Substring(4, 2), "")) & "'"
+                            strSql = strSql & ",'" & SqlLiteralText(If(w_j2003_09.Trim() <> "", Mid(w_j2003_09, 1, 2), "")) & "'"
+                            strSql = strSql & ",'" & SqlLiteralText(If(w_j2003_09.Trim() <> "", Mid(w_j2003_09, 3, 2), "")) & "'"
+                            strSql = strSql & ",'" & SqlLiteralText(If(w_j2003_09.Trim() <> "", Mid(w_j2003_09, 5, 2), "")) & "'"
 
                             If nenka.Trim() <> "" And w_j2003_09.Trim() <> "" Then
                                 strSql = strSql & ", '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & NendoWork & "' AND 区分=2 AND CD='" & SqlLiteralText(w_j2003_09.Trim()) & "'")) & "'"

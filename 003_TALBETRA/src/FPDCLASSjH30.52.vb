@@ -60,9 +60,9 @@ Partial Public Class FPDCLASSjH30
                             sql += "," & "J3031" & " = " & Val(JISYFDW2(9, I))       '　③-２再掲認知症施策推進事業費（２２）
                             '　③-３認知症施策推進総合事業費
                             sql += "," & "J300101" & " = '" & EscapeSqlLiteral(JISYFDW2(10, I)) & "'"
-                            sql += "," & "J300201" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_２２.Trim <> "", w地域特定政策事業コード_２２.Substring(0, 2), "")) & "'"
-                            sql += "," & "J300301" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_２２.Trim <> "", w地域特定政策事業コード_２２.Substring(2, 2), "")) & "'"
-                            sql += "," & "J300401" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_２２.Trim <> "", w地域特定政策事業コード_２２.Substring(4, 2), "")) & "'"
+                            sql += "," & "J300201" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_２２.Trim <> "", Mid(w地域特定政策事業コード_２２, 1, 2), "")) & "'"
+                            sql += "," & "J300301" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_２２.Trim <> "", Mid(w地域特定政策事業コード_２２, 3, 2), "")) & "'"
+                            sql += "," & "J300401" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_２２.Trim <> "", Mid(w地域特定政策事業コード_２２, 5, 2), "")) & "'"
                             If W年度.Trim <> "" And w地域特定政策事業コード_２２.Trim <> "" Then
                                 sql += "," & "J304001" & " = '" & EscapeSqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & EscapeSqlLiteral(w地域特定政策事業コード_２２.Trim) & "'")) & "'"
                             Else
@@ -72,9 +72,9 @@ Partial Public Class FPDCLASSjH30
                             sql += "," & "J304401" & " = " & Val(JISYFDW2(12, I)) / 100000
                             sql += "," & "J304501" & " = " & Val(JISYFDW2(13, I))
                             sql += "," & "J300102" & " = '" & EscapeSqlLiteral(JISYFDW2(14, I)) & "'"
-                            sql += "," & "J300202" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_２３.Trim <> "", w地域特定政策事業コード_２３.Substring(0, 2), "")) & "'"
-                            sql += "," & "J300302" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_２３.Trim <> "", w地域特定政策事業コード_２３.Substring(2, 2), "")) & "'"
-                            sql += "," & "J300402" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_２３.Trim <> "", w地域特定政策事業コード_２３.Substring(4, 2), "")) & "'"
+                            sql += "," & "J300202" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_２３.Trim <> "", Mid(w地域特定政策事業コード_２３, 1, 2), "")) & "'"
+                            sql += "," & "J300302" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_２３.Trim <> "", Mid(w地域特定政策事業コード_２３, 3, 2), "")) & "'"
+                            sql += "," & "J300402" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_２３.Trim <> "", Mid(w地域特定政策事業コード_２３, 5, 2), "")) & "'"
                             If W年度.Trim <> "" And w地域特定政策事業コード_２３.Trim <> "" Then
                                 sql += "," & "J304002" & " = '" & EscapeSqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & EscapeSqlLiteral(w地域特定政策事業コード_２３.Trim) & "'")) & "'"
                             Else
@@ -84,9 +84,9 @@ Partial Public Class FPDCLASSjH30
                             sql += "," & "J304402" & " = " & Val(JISYFDW2(16, I)) / 100000
                             sql += "," & "J304502" & " = " & Val(JISYFDW2(17, I))
                             sql += "," & "J300103" & " = '" & EscapeSqlLiteral(JISYFDW2(18, I)) & "'"
-                            sql += "," & "J300203" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_２４.Trim <> "", w地域特定政策事業コード_２４.Substring(0, 2), "")) & "'"
-                            sql += "," & "J300303" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_２４.Trim <> "", w地域特定政策事業コード_２４.Substring(2, 2), "")) & "'"
-                            sql += "," & "J300403" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_２４.Trim <> "", w地域特定政策事業コード_２４.Substring(4, 2), "")) & "'"
+                            sql += "," & "J300203" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_２４.Trim <> "", Mid(w地域特定政策事業コード_２４, 1, 2), "")) & "'"
+                            sql += "," & "J300303" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_２４.Trim <> "", Mid(w地域特定政策事業コード_２４, 3, 2), "")) & "'"
+                            sql += "," & "J300403" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_２４.Trim <> "", Mid(w地域特定政策事業コード_２４, 5, 2), "")) & "'"
                             If W年度.Trim <> "" And w地域特定政策事業コード_２４.Trim <> "" Then
                                 sql += "," & "J304003" & " = '" & EscapeSqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & EscapeSqlLiteral(w地域特定政策事業コード_２４.Trim) & "'")) & "'"
                             Else
@@ -96,9 +96,9 @@ Partial Public Class FPDCLASSjH30
                             sql += "," & "J304403" & " = " & Val(JISYFDW2(20, I)) / 100000
                             sql += "," & "J304503" & " = " & Val(JISYFDW2(21, I))
                             sql += "," & "J300104" & " = '" & EscapeSqlLiteral(JISYFDW2(22, I)) & "'"
-                            sql += "," & "J300204" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_２５.Trim <> "", w地域特定政策事業コード_２５.Substring(0, 2), "")) & "'"
-                            sql += "," & "J300304" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_２５.Trim <> "", w地域特定政策事業コード_２５.Substring(2, 2), "")) & "'"
-                            sql += "," & "J300404" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_２５.Trim <> "", w地域特定政策事業コード_２５.Substring(4, 2), "")) & "'"
+                            sql += "," & "J300204" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_２５.Trim <> "", Mid(w地域特定政策事業コード_２５, 1, 2), "")) & "'"
+                            sql += "," & "J300304" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_２５.Trim <> "", Mid(w地域特定政策事業コード_２５, 3, 2), "")) & "'"
+                            sql += "," & "J300404" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_２５.Trim <> "", Mid(w地域特定政策事業コード_２５, 5, 2), "")) & "'"
                             If W年度.Trim <> "" And w地域特定政策事業コード_２５.Trim <> "" Then
                                 sql += "," & "J304004" & " = '" & EscapeSqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & EscapeSqlLiteral(w地域特定政策事業コード_２５.Trim) & "'")) & "'"
                             Else
@@ -108,9 +108,9 @@ Partial Public Class FPDCLASSjH30
                             sql += "," & "J304404" & " = " & Val(JISYFDW2(24, I)) / 100000
                             sql += "," & "J304504" & " = " & Val(JISYFDW2(25, I))
                             sql += "," & "J300105" & " = '" & EscapeSqlLiteral(JISYFDW2(26, I)) & "'"
-                            sql += "," & "J300205" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_２６.Trim <> "", w地域特定政策事業コード_２６.Substring(0, 2), "")) & "'"
-                            sql += "," & "J300305" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_２６.Trim <> "", w地域特定政策事業コード_２６.Substring(2, 2), "")) & "'"
-                            sql += "," & "J300405" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_２６.Trim <> "", w地域特定政策事業コード_２６.Substring(4, 2), "")) & "'"
+                            sql += "," & "J300205" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_２６.Trim <> "", Mid(w地域特定政策事業コード_２６, 1, 2), "")) & "'"
+                            sql += "," & "J300305" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_２６.Trim <> "", Mid(w地域特定政策事業コード_２６, 3, 2), "")) & "'"
+                            sql += "," & "J300405" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_２６.Trim <> "", Mid(w地域特定政策事業コード_２６, 5, 2), "")) & "'"
                             If W年度.Trim <> "" And w地域特定政策事業コード_２６.Trim <> "" Then
                                 sql += "," & "J304005" & " = '" & EscapeSqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & EscapeSqlLiteral(w地域特定政策事業コード_２６.Trim) & "'")) & "'"
                             Else
@@ -120,9 +120,9 @@ Partial Public Class FPDCLASSjH30
                             sql += "," & "J304405" & " = " & Val(JISYFDW2(28, I)) / 100000
                             sql += "," & "J304505" & " = " & Val(JISYFDW2(29, I))
                             sql += "," & "J300106" & " = '" & EscapeSqlLiteral(JISYFDW2(30, I)) & "'"
-                            sql += "," & "J300206" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_２７.Trim <> "", w地域特定政策事業コード_２７.Substring(0, 2), "")) & "'"
-                            sql += "," & "J300306" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_２７.Trim <> "", w地域特定政策事業コード_２７.Substring(2, 2), "")) & "'"
-                            sql += "," & "J300406" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_２７.Trim <> "", w地域特定政策事業コード_２７.Substring(4, 2), "")) & "'"
+                            sql += "," & "J300206" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_２７.Trim <> "", Mid(w地域特定政策事業コード_２７, 1, 2), "")) & "'"
+                            sql += "," & "J300306" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_２７.Trim <> "", Mid(w地域特定政策事業コード_２７, 3, 2), "")) & "'"
+                            sql += "," & "J300406" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_２７.Trim <> "", Mid(w地域特定政策事業コード_２７, 5, 2), "")) & "'"
                             If W年度.Trim <> "" And w地域特定政策事業コード_２７.Trim <> "" Then
                                 sql += "," & "J304006" & " = '" & EscapeSqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & EscapeSqlLiteral(w地域特定政策事業コード_２７.Trim) & "'")) & "'"
                             Else
@@ -132,9 +132,9 @@ Partial Public Class FPDCLASSjH30
                             sql += "," & "J304406" & " = " & Val(JISYFDW2(32, I)) / 100000
                             sql += "," & "J304506" & " = " & Val(JISYFDW2(33, I))
                             sql += "," & "J300107" & " = '" & EscapeSqlLiteral(JISYFDW2(34, I)) & "'"
-                            sql += "," & "J300207" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_２８.Trim <> "", w地域特定政策事業コード_２８.Substring(0, 2), "")) & "'"
-                            sql += "," & "J300307" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_２８.Trim <> "", w地域特定政策事業コード_２８.Substring(2, 2), "")) & "'"
-                            sql += "," & "J300407" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_２８.Trim <> "", w地域特定政策事業コード_２８.Substring(4, 2), "")) & "'"
+                            sql += "," & "J300207" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_２８.Trim <> "", Mid(w地域特定政策事業コード_２８, 1, 2), "")) & "'"
+                            sql += "," & "J300307" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_２８.Trim <> "", Mid(w地域特定政策事業コード_２８, 3, 2), "")) & "'"
+                            sql += "," & "J300407" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_２８.Trim <> "", Mid(w地域特定政策事業コード_２８, 5, 2), "")) & "'"
                             If W年度.Trim <> "" And w地域特定政策事業コード_２８.Trim <> "" Then
                                 sql += "," & "J304007" & " = '" & EscapeSqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & EscapeSqlLiteral(w地域特定政策事業コード_２８.Trim) & "'")) & "'"
                             Else
@@ -152,9 +152,9 @@ Partial Public Class FPDCLASSjH30
                             sql += "," & "J4031" & " = " & Val(予防(1))     '　　-２介護予防事業費（介護予防ケアマネジメント再掲）（３２）
                             '　　-３地域特定政策事業費（在宅生活継続支援事業（３３～３５，３８～４０，４３～４５））（３３～３５）
                             sql += "," & "J400101" & " = '" & EscapeSqlLiteral(予防(2)) & "'"
-                            sql += "," & "J400201" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_２９.Trim <> "", w地域特定政策事業コード_２９.Substring(0, 2), "")) & "'"
-                            sql += "," & "J400301" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_２９.Trim <> "", w地域特定政策事業コード_２９.Substring(2, 2), "")) & "'"
-                            sql += "," & "J400401" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_２９.Trim <> "", w地域特定政策事業コード_２９.Substring(4, 2), "")) & "'"
+                            sql += "," & "J400201" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_２９.Trim <> "", Mid(w地域特定政策事業コード_２９, 1, 2), "")) & "'"
+                            sql += "," & "J400301" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_２９.Trim <> "", Mid(w地域特定政策事業コード_２９, 3, 2), "")) & "'"
+                            sql += "," & "J400401" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_２９.Trim <> "", Mid(w地域特定政策事業コード_２９, 5, 2), "")) & "'"
                             If W年度.Trim <> "" And w地域特定政策事業コード_２９.Trim <> "" Then
                                 sql += "," & "J404001" & " = '" & EscapeSqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & EscapeSqlLiteral(w地域特定政策事業コード_２９.Trim) & "'")) & "'"
                             Else
@@ -164,9 +164,9 @@ Partial Public Class FPDCLASSjH30
                             sql += "," & "J404401" & " = " & Val(予防(4)) / 100000
                             sql += "," & "J404501" & " = " & Val(予防(5))
                             sql += "," & "J400102" & " = '" & EscapeSqlLiteral(予防(6)) & "'"
-                            sql += "," & "J400202" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_３０.Trim <> "", w地域特定政策事業コード_３０.Substring(0, 2), "")) & "'"
-                            sql += "," & "J400302" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_３０.Trim <> "", w地域特定政策事業コード_３０.Substring(2, 2), "")) & "'"
-                            sql += "," & "J400402" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_３０.Trim <> "", w地域特定政策事業コード_３０.Substring(4, 2), "")) & "'"
+                            sql += "," & "J400202" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_３０.Trim <> "", Mid(w地域特定政策事業コード_３０, 1, 2), "")) & "'"
+                            sql += "," & "J400302" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_３０.Trim <> "", Mid(w地域特定政策事業コード_３０, 3, 2), "")) & "'"
+                            sql += "," & "J400402" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_３０.Trim <> "", Mid(w地域特定政策事業コード_３０, 5, 2), "")) & "'"
                             If W年度.Trim <> "" And w地域特定政策事業コード_３０.Trim <> "" Then
                                 sql += "," & "J404002" & " = '" & EscapeSqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & EscapeSqlLiteral(w地域特定政策事業コード_３０.Trim) & "'")) & "'"
                             Else
@@ -176,9 +176,9 @@ Partial Public Class FPDCLASSjH30
                             sql += "," & "J404402" & " = " & Val(予防(8)) / 100000
                             sql += "," & "J404502" & " = " & Val(予防(9))
                             sql += "," & "J400103" & " = '" & EscapeSqlLiteral(予防(10)) & "'"
-                            sql += "," & "J400203" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_３１.Trim <> "", w地域特定政策事業コード_３１.Substring(0, 2), "")) & "'"
-                            sql += "," & "J400303" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_３１.Trim <> "", w地域特定政策事業コード_３１.Substring(2, 2), "")) & "'"
-                            sql += "," & "J400403" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_３１.Trim <> "", w地域特定政策事業コード_３１.Substring(4, 2), "")) & "'"
+                            sql += "," & "J400203" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_３１.Trim <> "", Mid(w地域特定政策事業コード_３１, 1, 2), "")) & "'"
+                            sql += "," & "J400303" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_３１.Trim <> "", Mid(w地域特定政策事業コード_３１, 3, 2), "")) & "'"
+                            sql += "," & "J400403" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_３１.Trim <> "", Mid(w地域特定政策事業コード_３１, 5, 2), "")) & "'"
                             If W年度.Trim <> "" And w地域特定政策事業コード_３１.Trim <> "" Then
                                 sql += "," & "J404003" & " = '" & EscapeSqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & EscapeSqlLiteral(w地域特定政策事業コード_３１.Trim) & "'")) & "'"
                             Else
@@ -188,9 +188,9 @@ Partial Public Class FPDCLASSjH30
                             sql += "," & "J404403" & " = " & Val(予防(12)) / 100000
                             sql += "," & "J404503" & " = " & Val(予防(13))
                             sql += "," & "J400104" & " = '" & EscapeSqlLiteral(予防(14)) & "'"
-                            sql += "," & "J400204" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_３２.Trim <> "", w地域特定政策事業コード_３２.Substring(0, 2), "")) & "'"
-                            sql += "," & "J400304" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_３２.Trim <> "", w地域特定政策事業コード_３２.Substring(2, 2), "")) & "'"
-                            sql += "," & "J400404" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_３２.Trim <> "", w地域特定政策事業コード_３２.Substring(4, 2), "")) & "'"
+                            sql += "," & "J400204" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_３２.Trim <> "", Mid(w地域特定政策事業コード_３２, 1, 2), "")) & "'"
+                            sql += "," & "J400304" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_３２.Trim <> "", Mid(w地域特定政策事業コード_３２, 3, 2), "")) & "'"
+                            sql += "," & "J400404" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_３２.Trim <> "", Mid(w地域特定政策事業コード_３２, 5, 2), "")) & "'"
                             If W年度.Trim <> "" And w地域特定政策事業コード_３２.Trim <> "" Then
                                 sql += "," & "J404004" & " = '" & EscapeSqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & EscapeSqlLiteral(w地域特定政策事業コード_３２.Trim) & "'")) & "'"
                             Else
@@ -200,9 +200,9 @@ Partial Public Class FPDCLASSjH30
                             sql += "," & "J404404" & " = " & Val(予防(16)) / 100000
                             sql += "," & "J404504" & " = " & Val(予防(17))
                             sql += "," & "J400105" & " = '" & EscapeSqlLiteral(予防(18)) & "'"
-                            sql += "," & "J400205" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_３３.Trim <> "", w地域特定政策事業コード_３３.Substring(0, 2), "")) & "'"
-                            sql += "," & "J400305" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_３３.Trim <> "", w地域特定政策事業コード_３３.Substring(2, 2), "")) & "'"
-                            sql += "," & "J400405" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_３３.Trim <> "", w地域特定政策事業コード_３３.Substring(4, 2), "")) & "'"
+                            sql += "," & "J400205" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_３３.Trim <> "", Mid(w地域特定政策事業コード_３３, 1, 2), "")) & "'"
+                            sql += "," & "J400305" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_３３.Trim <> "", Mid(w地域特定政策事業コード_３３, 3, 2), "")) & "'"
+                            sql += "," & "J400405" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_３３.Trim <> "", Mid(w地域特定政策事業コード_３３, 5, 2), "")) & "'"
                             If W年度.Trim <> "" And w地域特定政策事業コード_３３.Trim <> "" Then
                                 sql += "," & "J404005" & " = '" & EscapeSqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & EscapeSqlLiteral(w地域特定政策事業コード_３３.Trim) & "'")) & "'"
                             Else
@@ -212,9 +212,9 @@ Partial Public Class FPDCLASSjH30
                             sql += "," & "J404405" & " = " & Val(予防(20)) / 100000
                             sql += "," & "J404505" & " = " & Val(予防(21))
                             sql += "," & "J400106" & " = '" & EscapeSqlLiteral(予防(22)) & "'"
-                            sql += "," & "J400206" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_３４.Trim <> "", w地域特定政策事業コード_３４.Substring(0, 2), "")) & "'"
-                            sql += "," & "J400306" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_３４.Trim <> "", w地域特定政策事業コード_３４.Substring(2, 2), "")) & "'"
-                            sql += "," & "J400406" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_３４.Trim <> "", w地域特定政策事業コード_３４.Substring(4, 2), "")) & "'"
+                            sql += "," & "J400206" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_３４.Trim <> "", Mid(w地域特定政策事業コード_３４, 1, 2), "")) & "'"
+                            sql += "," & "J400306" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_３４.Trim <> "", Mid(w地域特定政策事業コード_３４, 3, 2), "")) & "'"
+                            sql += "," & "J400406" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_３４.Trim <> "", Mid(w地域特定政策事業コード_３４, 5, 2), "")) & "'"
                             If W年度.Trim <> "" And w地域特定政策事業コード_３４.Trim <> "" Then
                                 sql += "," & "J404006" & " = '" & EscapeSqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & EscapeSqlLiteral(w地域特定政策事業コード_３４.Trim) & "'")) & "'"
                             Else
@@ -224,9 +224,9 @@ Partial Public Class FPDCLASSjH30
                             sql += "," & "J404406" & " = " & Val(予防(24)) / 100000
                             sql += "," & "J404506" & " = " & Val(予防(25))
                             sql += "," & "J400107" & " = '" & EscapeSqlLiteral(予防(26)) & "'"
-                            sql += "," & "J400207" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_３５.Trim <> "", w地域特定政策事業コード_３５.Substring(0, 2), "")) & "'"
-                            sql += "," & "J400307" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_３５.Trim <> "", w地域特定政策事業コード_３５.Substring(2, 2), "")) & "'"
-                            sql += "," & "J400407" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_３５.Trim <> "", w地域特定政策事業コード_３５.Substring(4, 2), "")) & "'"
+                            sql += "," & "J400207" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_３５.Trim <> "", Mid(w地域特定政策事業コード_３５, 1, 2), "")) & "'"
+                            sql += "," & "J400307" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_３５.Trim <> "", Mid(w地域特定政策事業コード_３５, 3, 2), "")) & "'"
+                            sql += "," & "J400407" & " = '" & EscapeSqlLiteral(If(w地域特定政策事業コード_３５.Trim <> "", Mid(w地域特定政策事業コード_３５, 5, 2), "")) & "'"
                             If W年度.Trim <> "" And w地域特定政策事業コード_３５.Trim <> "" Then
                                 sql += "," & "J404007" & " = '" & EscapeSqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & EscapeSqlLiteral(w地域特定政策事業コード_３５.Trim) & "'")) & "'"
                             Else
@@ -605,9 +605,9 @@ Partial Public Class FPDCLASSjH30
                                 sql += "," & Val(JISYFDW2(9, I))       '　　　〃　　　　（２２）
                                 '①－４地域特定政策事業費（４２，４３，４６，４７，５０，５１，５４，５５，５８，５９）
                                 sql += ", '" & EscapeSqlLiteral(JISYFDW2(10, I)) & "'"             '①－４地域特定政策事業コード（４２）
-                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_２２.Trim <> "", w地域特定政策事業コード_２２.Substring(0, 2), "")) & "'"
-                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_２２.Trim <> "", w地域特定政策事業コード_２２.Substring(2, 2), "")) & "'"
-                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_２２.Trim <> "", w地域特定政策事業コード_２２.Substring(4, 2), "")) & "'"
+                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_２２.Trim <> "", Mid(w地域特定政策事業コード_２２, 1, 2), "")) & "'"
+                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_２２.Trim <> "", Mid(w地域特定政策事業コード_２２, 3, 2), "")) & "'"
+                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_２２.Trim <> "", Mid(w地域特定政策事業コード_２２, 5, 2), "")) & "'"
                                 If W年度.Trim <> "" And w地域特定政策事業コード_２２.Trim <> "" Then
                                     sql += ", '" & EscapeSqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & EscapeSqlLiteral(w地域特定政策事業コード_２２.Trim) & "'")) & "'"
                                 Else
@@ -617,9 +617,9 @@ Partial Public Class FPDCLASSjH30
                                 sql += "," & Val(JISYFDW2(12, I)) / 100000
                                 sql += "," & Val(JISYFDW2(13, I))
                                 sql += ", '" & EscapeSqlLiteral(JISYFDW2(14, I)) & "'"
-                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_２３.Trim <> "", w地域特定政策事業コード_２３.Substring(0, 2), "")) & "'"
-                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_２３.Trim <> "", w地域特定政策事業コード_２３.Substring(2, 2), "")) & "'"
-                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_２３.Trim <> "", w地域特定政策事業コード_２３.Substring(4, 2), "")) & "'"
+                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_２３.Trim <> "", Mid(w地域特定政策事業コード_２３, 1, 2), "")) & "'"
+                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_２３.Trim <> "", Mid(w地域特定政策事業コード_２３, 3, 2), "")) & "'"
+                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_２３.Trim <> "", Mid(w地域特定政策事業コード_２３, 5, 2), "")) & "'"
                                 If W年度.Trim <> "" And w地域特定政策事業コード_２３.Trim <> "" Then
                                     sql += ", '" & EscapeSqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & EscapeSqlLiteral(w地域特定政策事業コード_２３.Trim) & "'")) & "'"
                                 Else
@@ -629,9 +629,9 @@ Partial Public Class FPDCLASSjH30
                                 sql += "," & Val(JISYFDW2(16, I)) / 100000
                                 sql += "," & Val(JISYFDW2(17, I))
                                 sql += ", '" & EscapeSqlLiteral(JISYFDW2(18, I)) & "'"
-                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_２４.Trim <> "", w地域特定政策事業コード_２４.Substring(0, 2), "")) & "'"
-                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_２４.Trim <> "", w地域特定政策事業コード_２４.Substring(2, 2), "")) & "'"
-                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_２４.Trim <> "", w地域特定政策事業コード_２４.Substring(4, 2), "")) & "'"
+                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_２４.Trim <> "", Mid(w地域特定政策事業コード_２４, 1, 2), "")) & "'"
+                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_２４.Trim <> "", Mid(w地域特定政策事業コード_２４, 3, 2), "")) & "'"
+                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_２４.Trim <> "", Mid(w地域特定政策事業コード_２４, 5, 2), "")) & "'"
                                 If W年度.Trim <> "" And w地域特定政策事業コード_２４.Trim <> "" Then
                                     sql += ", '" & EscapeSqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & EscapeSqlLiteral(w地域特定政策事業コード_２４.Trim) & "'")) & "'"
                                 Else
@@ -641,9 +641,9 @@ Partial Public Class FPDCLASSjH30
                                 sql += "," & Val(JISYFDW2(20, I)) / 100000
                                 sql += "," & Val(JISYFDW2(21, I))
                                 sql += ", '" & EscapeSqlLiteral(JISYFDW2(22, I)) & "'"
-                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_２５.Trim <> "", w地域特定政策事業コード_２５.Substring(0, 2), "")) & "'"
-                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_２５.Trim <> "", w地域特定政策事業コード_２５.Substring(2, 2), "")) & "'"
-                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_２５.Trim <> "", w地域特定政策事業コード_２５.Substring(4, 2), "")) & "'"
+                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_２５.Trim <> "", Mid(w地域特定政策事業コード_２５, 1, 2), "")) & "'"
+                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_２５.Trim <> "", Mid(w地域特定政策事業コード_２５, 3, 2), "")) & "'"
+                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_２５.Trim <> "", Mid(w地域特定政策事業コード_２５, 5, 2), "")) & "'"
                                 If W年度.Trim <> "" And w地域特定政策事業コード_２５.Trim <> "" Then
                                     sql += ", '" & EscapeSqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & EscapeSqlLiteral(w地域特定政策事業コード_２５.Trim) & "'")) & "'"
                                 Else
@@ -653,9 +653,9 @@ Partial Public Class FPDCLASSjH30
                                 sql += "," & Val(JISYFDW2(24, I)) / 100000
                                 sql += "," & Val(JISYFDW2(25, I))
                                 sql += ", '" & EscapeSqlLiteral(JISYFDW2(26, I)) & "'"
-                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_２６.Trim <> "", w地域特定政策事業コード_２６.Substring(0, 2), "")) & "'"
-                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_２６.Trim <> "", w地域特定政策事業コード_２６.Substring(2, 2), "")) & "'"
-                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_２６.Trim <> "", w地域特定政策事業コード_２６.Substring(4, 2), "")) & "'"
+                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_２６.Trim <> "", Mid(w地域特定政策事業コード_２６, 1, 2), "")) & "'"
+                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_２６.Trim <> "", Mid(w地域特定政策事業コード_２６, 3, 2), "")) & "'"
+                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_２６.Trim <> "", Mid(w地域特定政策事業コード_２６, 5, 2), "")) & "'"
                                 If W年度.Trim <> "" And w地域特定政策事業コード_２６.Trim <> "" Then
                                     sql += ", '" & EscapeSqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & EscapeSqlLiteral(w地域特定政策事業コード_２６.Trim) & "'")) & "'"
                                 Else
@@ -665,9 +665,9 @@ Partial Public Class FPDCLASSjH30
                                 sql += "," & Val(JISYFDW2(28, I)) / 100000
                                 sql += "," & Val(JISYFDW2(29, I))
                                 sql += ", '" & EscapeSqlLiteral(JISYFDW2(30, I)) & "'"
-                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_２７.Trim <> "", w地域特定政策事業コード_２７.Substring(0, 2), "")) & "'"
-                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_２７.Trim <> "", w地域特定政策事業コード_２７.Substring(2, 2), "")) & "'"
-                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_２７.Trim <> "", w地域特定政策事業コード_２７.Substring(4, 2), "")) & "'"
+                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_２７.Trim <> "", Mid(w地域特定政策事業コード_２７, 1, 2), "")) & "'"
+                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_２７.Trim <> "", Mid(w地域特定政策事業コード_２７, 3, 2), "")) & "'"
+                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_２７.Trim <> "", Mid(w地域特定政策事業コード_２７, 5, 2), "")) & "'"
                                 If W年度.Trim <> "" And w地域特定政策事業コード_２７.Trim <> "" Then
                                     sql += ", '" & EscapeSqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & EscapeSqlLiteral(w地域特定政策事業コード_２７.Trim) & "'")) & "'"
                                 Else
@@ -677,9 +677,9 @@ Partial Public Class FPDCLASSjH30
                                 sql += "," & Val(JISYFDW2(32, I)) / 100000
                                 sql += "," & Val(JISYFDW2(33, I))
                                 sql += ", '" & EscapeSqlLiteral(JISYFDW2(34, I)) & "'"
-                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_２８.Trim <> "", w地域特定政策事業コード_２８.Substring(0, 2), "")) & "'"
-                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_２８.Trim <> "", w地域特定政策事業コード_２８.Substring(2, 2), "")) & "'"
-                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_２８.Trim <> "", w地域特定政策事業コード_２８.Substring(4, 2), "")) & "'"
+                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_２８.Trim <> "", Mid(w地域特定政策事業コード_２８, 1, 2), "")) & "'"
+                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_２８.Trim <> "", Mid(w地域特定政策事業コード_２８, 3, 2), "")) & "'"
+                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_２８.Trim <> "", Mid(w地域特定政策事業コード_２８, 5, 2), "")) & "'"
                                 If W年度.Trim <> "" And w地域特定政策事業コード_２８.Trim <> "" Then
                                     sql += ", '" & EscapeSqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & EscapeSqlLiteral(w地域特定政策事業コード_２８.Trim) & "'")) & "'"
                                 Else
@@ -697,9 +697,9 @@ Partial Public Class FPDCLASSjH30
                                 sql += "," & Val(予防(1))     '　　-２介護予防事業費（介護予防ケアマネジメント再掲）（３２）
                                 '　　-３地域特定政策事業費（在宅生活継続支援事業（３３～３５，３８～４０，４３～４５））（３３～３５）
                                 sql += ", '" & EscapeSqlLiteral(予防(2)) & "'"
-                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_２９.Trim <> "", w地域特定政策事業コード_２９.Substring(0, 2), "")) & "'"
-                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_２９.Trim <> "", w地域特定政策事業コード_２９.Substring(2, 2), "")) & "'"
-                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_２９.Trim <> "", w地域特定政策事業コード_２９.Substring(4, 2), "")) & "'"
+                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_２９.Trim <> "", Mid(w地域特定政策事業コード_２９, 1, 2), "")) & "'"
+                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_２９.Trim <> "", Mid(w地域特定政策事業コード_２９, 3, 2), "")) & "'"
+                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_２９.Trim <> "", Mid(w地域特定政策事業コード_２９, 5, 2), "")) & "'"
                                 If W年度.Trim <> "" And w地域特定政策事業コード_２９.Trim <> "" Then
                                     sql += ", '" & EscapeSqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & EscapeSqlLiteral(w地域特定政策事業コード_２９.Trim) & "'")) & "'"
                                 Else
@@ -709,9 +709,9 @@ Partial Public Class FPDCLASSjH30
                                 sql += "," & Val(予防(4)) / 100000
                                 sql += "," & Val(予防(5))
                                 sql += ", '" & EscapeSqlLiteral(予防(6)) & "'"
-                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_３０.Trim <> "", w地域特定政策事業コード_３０.Substring(0, 2), "")) & "'"
-                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_３０.Trim <> "", w地域特定政策事業コード_３０.Substring(2, 2), "")) & "'"
-                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_３０.Trim <> "", w地域特定政策事業コード_３０.Substring(4, 2), "")) & "'"
+                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_３０.Trim <> "", Mid(w地域特定政策事業コード_３０, 1, 2), "")) & "'"
+                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_３０.Trim <> "", Mid(w地域特定政策事業コード_３０, 3, 2), "")) & "'"
+                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_３０.Trim <> "", Mid(w地域特定政策事業コード_３０, 5, 2), "")) & "'"
                                 If W年度.Trim <> "" And w地域特定政策事業コード_３０.Trim <> "" Then
                                     sql += ", '" & EscapeSqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & EscapeSqlLiteral(w地域特定政策事業コード_３０.Trim) & "'")) & "'"
                                 Else
@@ -721,9 +721,9 @@ Partial Public Class FPDCLASSjH30
                                 sql += "," & Val(予防(8)) / 100000
                                 sql += "," & Val(予防(9))
                                 sql += ", '" & EscapeSqlLiteral(予防(10)) & "'"
-                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_３１.Trim <> "", w地域特定政策事業コード_３１.Substring(0, 2), "")) & "'"
-                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_３１.Trim <> "", w地域特定政策事業コード_３１.Substring(2, 2), "")) & "'"
-                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_３１.Trim <> "", w地域特定政策事業コード_３１.Substring(4, 2), "")) & "'"
+                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_３１.Trim <> "", Mid(w地域特定政策事業コード_３１, 1, 2), "")) & "'"
+                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_３１.Trim <> "", Mid(w地域特定政策事業コード_３１, 3, 2), "")) & "'"
+                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_３１.Trim <> "", Mid(w地域特定政策事業コード_３１, 5, 2), "")) & "'"
                                 If W年度.Trim <> "" And w地域特定政策事業コード_３１.Trim <> "" Then
                                     sql += ", '" & EscapeSqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & EscapeSqlLiteral(w地域特定政策事業コード_３１.Trim) & "'")) & "'"
                                 Else
@@ -733,9 +733,9 @@ Partial Public Class FPDCLASSjH30
                                 sql += "," & Val(予防(12)) / 100000
                                 sql += "," & Val(予防(13))
                                 sql += ", '" & EscapeSqlLiteral(予防(14)) & "'"
-                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_３２.Trim <> "", w地域特定政策事業コード_３２.Substring(0, 2), "")) & "'"
-                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_３２.Trim <> "", w地域特定政策事業コード_３２.Substring(2, 2), "")) & "'"
-                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_３２.Trim <> "", w地域特定政策事業コード_３２.Substring(4, 2), "")) & "'"
+                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_３２.Trim <> "", Mid(w地域特定政策事業コード_３２, 1, 2), "")) & "'"
+                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_３２.Trim <> "", Mid(w地域特定政策事業コード_３２, 3, 2), "")) & "'"
+                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_３２.Trim <> "", Mid(w地域特定政策事業コード_３２, 5, 2), "")) & "'"
                                 If W年度.Trim <> "" And w地域特定政策事業コード_３２.Trim <> "" Then
                                     sql += ", '" & EscapeSqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & EscapeSqlLiteral(w地域特定政策事業コード_３２.Trim) & "'")) & "'"
                                 Else
@@ -745,9 +745,9 @@ Partial Public Class FPDCLASSjH30
                                 sql += "," & Val(予防(16)) / 100000
                                 sql += "," & Val(予防(17))
                                 sql += ", '" & EscapeSqlLiteral(予防(18)) & "'"
-                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_３３.Trim <> "", w地域特定政策事業コード_３３.Substring(0, 2), "")) & "'"
-                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_３３.Trim <> "", w地域特定政策事業コード_３３.Substring(2, 2), "")) & "'"
-                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_３３.Trim <> "", w地域特定政策事業コード_３３.Substring(4, 2), "")) & "'"
+                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_３３.Trim <> "", Mid(w地域特定政策事業コード_３３, 1, 2), "")) & "'"
+                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_３３.Trim <> "", Mid(w地域特定政策事業コード_３３, 3, 2), "")) & "'"
+                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_３３.Trim <> "", Mid(w地域特定政策事業コード_３３, 5, 2), "")) & "'"
                                 If W年度.Trim <> "" And w地域特定政策事業コード_３３.Trim <> "" Then
                                     sql += ", '" & EscapeSqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & EscapeSqlLiteral(w地域特定政策事業コード_３３.Trim) & "'")) & "'"
                                 Else
@@ -757,9 +757,9 @@ Partial Public Class FPDCLASSjH30
                                 sql += "," & Val(予防(20)) / 100000
                                 sql += "," & Val(予防(21))
                                 sql += ", '" & EscapeSqlLiteral(予防(22)) & "'"
-                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_３４.Trim <> "", w地域特定政策事業コード_３４.Substring(0, 2), "")) & "'"
-                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_３４.Trim <> "", w地域特定政策事業コード_３４.Substring(2, 2), "")) & "'"
-                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_３４.Trim <> "", w地域特定政策事業コード_３４.Substring(4, 2), "")) & "'"
+                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_３４.Trim <> "", Mid(w地域特定政策事業コード_３４, 1, 2), "")) & "'"
+                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_３４.Trim <> "", Mid(w地域特定政策事業コード_３４, 3, 2), "")) & "'"
+                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_３４.Trim <> "", Mid(w地域特定政策事業コード_３４, 5, 2), "")) & "'"
                                 If W年度.Trim <> "" And w地域特定政策事業コード_３４.Trim <> "" Then
                                     sql += ", '" & EscapeSqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & EscapeSqlLiteral(w地域特定政策事業コード_３４.Trim) & "'")) & "'"
                                 Else
@@ -769,9 +769,9 @@ Partial Public Class FPDCLASSjH30
                                 sql += "," & Val(予防(24)) / 100000
                                 sql += "," & Val(予防(25))
                                 sql += ", '" & EscapeSqlLiteral(予防(26)) & "'"
-                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_３５.Trim <> "", w地域特定政策事業コード_３５.Substring(0, 2), "")) & "'"
-                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_３５.Trim <> "", w地域特定政策事業コード_３５.Substring(2, 2), "")) & "'"
-                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_３５.Trim <> "", w地域特定政策事業コード_３５.Substring(4, 2), "")) & "'"
+                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_３５.Trim <> "", Mid(w地域特定政策事業コード_３５, 1, 2), "")) & "'"
+                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_３５.Trim <> "", Mid(w地域特定政策事業コード_３５, 3, 2), "")) & "'"
+                                sql += ",'" & EscapeSqlLiteral(If(w地域特定政策事業コード_３５.Trim <> "", Mid(w地域特定政策事業コード_３５, 5, 2), "")) & "'"
                                 If W年度.Trim <> "" And w地域特定政策事業コード_３５.Trim <> "" Then
                                     sql += ", '" & EscapeSqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & EscapeSqlLiteral(w地域特定政策事業コード_３５.Trim) & "'")) & "'"
                                 Else

@@ -66,9 +66,9 @@ Partial Public Class FPDCLASSjH30
                         SQL = SQL & ",J3021 = " & Val(JISYFDW2(8, i))
                         SQL = SQL & ",J3031 = " & Val(JISYFDW2(9, i))
                         SQL = SQL & ",J300101 = '" & SqlStr(JISYFDW2(10, i)) & "'"
-                        SQL = SQL & ",J300201 = '" & SqlStr(If(B1区分マスタ.Trim <> "", B1区分マスタ.Substring(0, 2), "")) & "'"
-                        SQL = SQL & ",J300301 = '" & SqlStr(If(B1区分マスタ.Trim <> "", B1区分マスタ.Substring(2, 2), "")) & "'"
-                        SQL = SQL & ",J300401 = '" & SqlStr(If(B1区分マスタ.Trim <> "", B1区分マスタ.Substring(4, 2), "")) & "'"
+                        SQL = SQL & ",J300201 = '" & SqlStr(If(B1区分マスタ.Trim <> "", Mid(B1区分マスタ, 1, 2), "")) & "'"
+                        SQL = SQL & ",J300301 = '" & SqlStr(If(B1区分マスタ.Trim <> "", Mid(B1区分マスタ, 3, 2), "")) & "'"
+                        SQL = SQL & ",J300401 = '" & SqlStr(If(B1区分マスタ.Trim <> "", Mid(B1区分マスタ, 5, 2), "")) & "'"
                         If NENDO.Trim <> "" And B1区分マスタ.Trim <> "" Then
                             SQL = SQL & ",J304001 = '" & SqlStr(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & SqlStr(B1区分マスタ.Trim) & "'")) & "'"
                         Else
@@ -78,9 +78,9 @@ Partial Public Class FPDCLASSjH30
                         SQL = SQL & ",J304401 = " & Val(JISYFDW2(12, i)) / 100000
                         SQL = SQL & ",J304501 = " & Val(JISYFDW2(13, i))
                         SQL = SQL & ",J300102 = '" & SqlStr(JISYFDW2(14, i)) & "'"
-                        SQL = SQL & ",J300202 = '" & SqlStr(If(B2区分マスタ.Trim <> "", B2区分マスタ.Substring(0, 2), "")) & "'"
-                        SQL = SQL & ",J300302 = '" & SqlStr(If(B2区分マスタ.Trim <> "", B2区分マスタ.Substring(2, 2), "")) & "'"
-                        SQL = SQL & ",J300402 = '" & SqlStr(If(B2区分マスタ.Trim <> "", B2区分マスタ.Substring(4, 2), "")) & "'"
+                        SQL = SQL & ",J300202 = '" & SqlStr(If(B2区分マスタ.Trim <> "", Mid(B2区分マスタ, 1, 2), "")) & "'"
+                        SQL = SQL & ",J300302 = '" & SqlStr(If(B2区分マスタ.Trim <> "", Mid(B2区分マスタ, 3, 2), "")) & "'"
+                        SQL = SQL & ",J300402 = '" & SqlStr(If(B2区分マスタ.Trim <> "", Mid(B2区分マスタ, 5, 2), "")) & "'"
                         If NENDO.Trim <> "" And B2区分マスタ.Trim <> "" Then
                             SQL = SQL & ",J304002 = '" & SqlStr(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & SqlStr(B2区分マスタ.Trim) & "'")) & "'"
                         Else
@@ -90,9 +90,9 @@ Partial Public Class FPDCLASSjH30
                         SQL = SQL & ",J304402 = " & Val(JISYFDW2(16, i)) / 100000
                         SQL = SQL & ",J304502 = " & Val(JISYFDW2(17, i))
                         SQL = SQL & ",J300103 = '" & SqlStr(JISYFDW2(18, i)) & "'"
-                        SQL = SQL & ",J300203 = '" & SqlStr(If(B3区分マスタ.Trim <> "", B3区分マスタ.Substring(0, 2), "")) & "'"
-                        SQL = SQL & ",J300303 = '" & SqlStr(If(B3区分マスタ.Trim <> "", B3区分マスタ.Substring(2, 2), "")) & "'"
-                        SQL = SQL & ",J300403 = '" & SqlStr(If(B3区分マスタ.Trim <> "", B3区分マスタ.Substring(4, 2), "")) & "'"
+                        SQL = SQL & ",J300203 = '" & SqlStr(If(B3区分マスタ.Trim <> "", Mid(B3区分マスタ, 1, 2), "")) & "'"
+                        SQL = SQL & ",J300303 = '" & SqlStr(If(B3区分マスタ.Trim <> "", Mid(B3区分マスタ, 3, 2), "")) & "'"
+                        SQL = SQL & ",J300403 = '" & SqlStr(If(B3区分マスタ.Trim <> "", Mid(B3区分マスタ, 5, 2), "")) & "'"
                         If NENDO.Trim <> "" And B3区分マスタ.Trim <> "" Then
                             SQL = SQL & ",J304003 = '" & SqlStr(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & SqlStr(B3区分マスタ.Trim) & "'")) & "'"
                         Else
@@ -102,9 +102,9 @@ Partial Public Class FPDCLASSjH30
                         SQL = SQL & ",J304403 = " & Val(JISYFDW2(20, i)) / 100000
                         SQL = SQL & ",J304503 = " & Val(JISYFDW2(21, i))
                         SQL = SQL & ",J300104 = '" & SqlStr(JISYFDW2(22, i)) & "'"
-                        SQL = SQL & ",J300204 = '" & SqlStr(If(B4区分マスタ.Trim <> "", B4区分マスタ.Substring(0, 2), "")) & "'"
-                        SQL = SQL & ",J300304 = '" & SqlStr(If(B4区分マスタ.Trim <> "", B4区分マスタ.Substring(2, 2), "")) & "'"
-                        SQL = SQL & ",J300404 = '" & SqlStr(If(B4区分マスタ.Trim <> "", B4区分マスタ.Substring(4, 2), "")) & "'"
+                        SQL = SQL & ",J300204 = '" & SqlStr(If(B4区分マスタ.Trim <> "", Mid(B4区分マスタ, 1, 2), "")) & "'"
+                        SQL = SQL & ",J300304 = '" & SqlStr(If(B4区分マスタ.Trim <> "", Mid(B4区分マスタ, 3, 2), "")) & "'"
+                        SQL = SQL & ",J300404 = '" & SqlStr(If(B4区分マスタ.Trim <> "", Mid(B4区分マスタ, 5, 2), "")) & "'"
                         If NENDO.Trim <> "" And B4区分マスタ.Trim <> "" Then
                             SQL = SQL & ",J304004 = '" & SqlStr(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & SqlStr(B4区分マスタ.Trim) & "'")) & "'"
                         Else
@@ -114,9 +114,9 @@ Partial Public Class FPDCLASSjH30
                         SQL = SQL & ",J304404 = " & Val(JISYFDW2(24, i)) / 100000
                         SQL = SQL & ",J304504 = " & Val(JISYFDW2(25, i))
                         SQL = SQL & ",J300105 = '" & SqlStr(JISYFDW2(26, i)) & "'"
-                        SQL = SQL & ",J300205 = '" & SqlStr(If(A区分.Trim <> "", A区分.Substring(0, 2), "")) & "'"
-                        SQL = SQL & ",J300305 = '" & SqlStr(If(A区分.Trim <> "", A区分.Substring(2, 2), "")) & "'"
-                        SQL = SQL & ",J300405 = '" & SqlStr(If(A区分.Trim <> "", A区分.Substring(4, 2), "")) & "'"
+                        SQL = SQL & ",J300205 = '" & SqlStr(If(A区分.Trim <> "", Mid(A区分, 1, 2), "")) & "'"
+                        SQL = SQL & ",J300305 = '" & SqlStr(If(A区分.Trim <> "", Mid(A区分, 3, 2), "")) & "'"
+                        SQL = SQL & ",J300405 = '" & SqlStr(If(A区分.Trim <> "", Mid(A区分, 5, 2), "")) & "'"
                         If NENDO.Trim <> "" And A区分.Trim <> "" Then
                             SQL = SQL & ",J304005 = '" & SqlStr(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & SqlStr(A区分.Trim) & "'")) & "'"
                         Else
@@ -126,9 +126,9 @@ Partial Public Class FPDCLASSjH30
                         SQL = SQL & ",J304405 = " & Val(JISYFDW2(28, i)) / 100000
                         SQL = SQL & ",J304505 = " & Val(JISYFDW2(29, i))
                         SQL = SQL & ",J300106 = '" & SqlStr(JISYFDW2(30, i)) & "'"
-                        SQL = SQL & ",J300206 = '" & SqlStr(If(B5区分マスタ.Trim <> "", B5区分マスタ.Substring(0, 2), "")) & "'"
-                        SQL = SQL & ",J300306 = '" & SqlStr(If(B5区分マスタ.Trim <> "", B5区分マスタ.Substring(2, 2), "")) & "'"
-                        SQL = SQL & ",J300406 = '" & SqlStr(If(B5区分マスタ.Trim <> "", B5区分マスタ.Substring(4, 2), "")) & "'"
+                        SQL = SQL & ",J300206 = '" & SqlStr(If(B5区分マスタ.Trim <> "", Mid(B5区分マスタ, 1, 2), "")) & "'"
+                        SQL = SQL & ",J300306 = '" & SqlStr(If(B5区分マスタ.Trim <> "", Mid(B5区分マスタ, 3, 2), "")) & "'"
+                        SQL = SQL & ",J300406 = '" & SqlStr(If(B5区分マスタ.Trim <> "", Mid(B5区分マスタ, 5, 2), "")) & "'"
                         If NENDO.Trim <> "" And B5区分マスタ.Trim <> "" Then
                             SQL = SQL & ",J304006 = '" & SqlStr(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & SqlStr(B5区分マスタ.Trim) & "'")) & "'"
                         Else
@@ -138,9 +138,9 @@ Partial Public Class FPDCLASSjH30
                         SQL = SQL & ",J304406 = " & Val(JISYFDW2(32, i)) / 100000
                         SQL = SQL & ",J304506 = " & Val(JISYFDW2(33, i))
                         SQL = SQL & ",J300107 = '" & SqlStr(JISYFDW2(34, i)) & "'"
-                        SQL = SQL & ",J300207 = '" & SqlStr(If(B6区分マスタ.Trim <> "", B6区分マスタ.Substring(0, 2), "")) & "'"
-                        SQL = SQL & ",J300307 = '" & SqlStr(If(B6区分マスタ.Trim <> "", B6区分マスタ.Substring(2, 2), "")) & "'"
-                        SQL = SQL & ",J300407 = '" & SqlStr(If(B6区分マスタ.Trim <> "", B6区分マスタ.Substring(4, 2), "")) & "'"
+                        SQL = SQL & ",J300207 = '" & SqlStr(If(B6区分マスタ.Trim <> "", Mid(B6区分マスタ, 1, 2), "")) & "'"
+                        SQL = SQL & ",J300307 = '" & SqlStr(If(B6区分マスタ.Trim <> "", Mid(B6区分マスタ, 3, 2), "")) & "'"
+                        SQL = SQL & ",J300407 = '" & SqlStr(If(B6区分マスタ.Trim <> "", Mid(B6区分マスタ, 5, 2), "")) & "'"
                         If NENDO.Trim <> "" And B6区分マスタ.Trim <> "" Then
                             SQL = SQL & ",J304007 = '" & SqlStr(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & SqlStr(B6区分マスタ.Trim) & "'")) & "'"
                         Else
@@ -156,9 +156,9 @@ Partial Public Class FPDCLASSjH30
                         SQL = SQL & ",J4021 = " & Val(ary(0))
                         SQL = SQL & ",J4031 = " & Val(ary(1))
                         SQL = SQL & ",J400101 = '" & SqlStr(ary(2)) & "'"
-                        SQL = SQL & ",J400201 = '" & SqlStr(If(B1区分の再掲分.Trim <> "", B1区分の再掲分.Substring(0, 2), "")) & "'"
-                        SQL = SQL & ",J400301 = '" & SqlStr(If(B1区分の再掲分.Trim <> "", B1区分の再掲分.Substring(2, 2), "")) & "'"
-                        SQL = SQL & ",J400401 = '" & SqlStr(If(B1区分の再掲分.Trim <> "", B1区分の再掲分.Substring(4, 2), "")) & "'"
+                        SQL = SQL & ",J400201 = '" & SqlStr(If(B1区分の再掲分.Trim <> "", Mid(B1区分の再掲分, 1, 2), "")) & "'"
+                        SQL = SQL & ",J400301 = '" & SqlStr(If(B1区分の再掲分.Trim <> "", Mid(B1区分の再掲分, 3, 2), "")) & "'"
+                        SQL = SQL & ",J400401 = '" & SqlStr(If(B1区分の再掲分.Trim <> "", Mid(B1区分の再掲分, 5, 2), "")) & "'"
                         If NENDO.Trim <> "" And B1区分の再掲分.Trim <> "" Then
                             SQL = SQL & ",J404001 = '" & SqlStr(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & SqlStr(B1区分の再掲分.Trim) & "'")) & "'"
                         Else
@@ -168,9 +168,9 @@ Partial Public Class FPDCLASSjH30
                         SQL = SQL & ",J404401 = " & Val(ary(4)) / 100000
                         SQL = SQL & ",J404501 = " & Val(ary(5))
                         SQL = SQL & ",J400102 = '" & SqlStr(ary(6)) & "'"
-                        SQL = SQL & ",J400202 = '" & SqlStr(If(B2区分の再掲分.Trim <> "", B2区分の再掲分.Substring(0, 2), "")) & "'"
-                        SQL = SQL & ",J400302 = '" & SqlStr(If(B2区分の再掲分.Trim <> "", B2区分の再掲分.Substring(2, 2), "")) & "'"
-                        SQL = SQL & ",J400402 = '" & SqlStr(If(B2区分の再掲分.Trim <> "", B2区分の再掲分.Substring(4, 2), "")) & "'"
+                        SQL = SQL & ",J400202 = '" & SqlStr(If(B2区分の再掲分.Trim <> "", Mid(B2区分の再掲分, 1, 2), "")) & "'"
+                        SQL = SQL & ",J400302 = '" & SqlStr(If(B2区分の再掲分.Trim <> "", Mid(B2区分の再掲分, 3, 2), "")) & "'"
+                        SQL = SQL & ",J400402 = '" & SqlStr(If(B2区分の再掲分.Trim <> "", Mid(B2区分の再掲分, 5, 2), "")) & "'"
                         If NENDO.Trim <> "" And B2区分の再掲分.Trim <> "" Then
                             SQL = SQL & ",J404002 = '" & SqlStr(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & SqlStr(B2区分の再掲分.Trim) & "'")) & "'"
                         Else
@@ -180,9 +180,9 @@ Partial Public Class FPDCLASSjH30
                         SQL = SQL & ",J404402 = " & Val(ary(8)) / 100000
                         SQL = SQL & ",J404502 = " & Val(ary(9))
                         SQL = SQL & ",J400103 = '" & SqlStr(ary(10)) & "'"
-                        SQL = SQL & ",J400203 = '" & SqlStr(If(B3区分.Trim <> "", B3区分.Substring(0, 2), "")) & "'"
-                        SQL = SQL & ",J400303 = '" & SqlStr(If(B3区分.Trim <> "", B3区分.Substring(2, 2), "")) & "'"
-                        SQL = SQL & ",J400403 = '" & SqlStr(If(B3区分.Trim <> "", B3区分.Substring(4, 2), "")) & "'"
+                        SQL = SQL & ",J400203 = '" & SqlStr(If(B3区分.Trim <> "", Mid(B3区分, 1, 2), "")) & "'"
+                        SQL = SQL & ",J400303 = '" & SqlStr(If(B3区分.Trim <> "", Mid(B3区分, 3, 2), "")) & "'"
+                        SQL = SQL & ",J400403 = '" & SqlStr(If(B3区分.Trim <> "", Mid(B3区分, 5, 2), "")) & "'"
                         If NENDO.Trim <> "" And B3区分.Trim <> "" Then
                             SQL = SQL & ",J404003 = '" & SqlStr(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & SqlStr(B3区分.Trim) & "'")) & "'"
                         Else
@@ -192,9 +192,9 @@ Partial Public Class FPDCLASSjH30
                         SQL = SQL & ",J404403 = " & Val(ary(12)) / 100000
                         SQL = SQL & ",J404503 = " & Val(ary(13))
                         SQL = SQL & ",J400104 = '" & SqlStr(ary(14)) & "'"
-                        SQL = SQL & ",J400204 = '" & SqlStr(If(B4区分.Trim <> "", B4区分.Substring(0, 2), "")) & "'"
-                        SQL = SQL & ",J400304 = '" & SqlStr(If(B4区分.Trim <> "", B4区分.Substring(2, 2), "")) & "'"
-                        SQL = SQL & ",J400404 = '" & SqlStr(If(B4区分.Trim <> "", B4区分.Substring(4, 2), "")) & "'"
+                        SQL = SQL & ",J400204 = '" & SqlStr(If(B4区分.Trim <> "", Mid(B4区分, 1, 2), "")) & "'"
+                        SQL = SQL & ",J400304 = '" & SqlStr(If(B4区分.Trim <> "", Mid(B4区分, 3, 2), "")) & "'"
+                        SQL = SQL & ",J400404 = '" & SqlStr(If(B4区分.Trim <> "", Mid(B4区分, 5, 2), "")) & "'"
                         If NENDO.Trim <> "" And B4区分.Trim <> "" Then
                             SQL = SQL & ",J404004 = '" & SqlStr(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & SqlStr(B4区分.Trim) & "'")) & "'"
                         Else
@@ -204,9 +204,9 @@ Partial Public Class FPDCLASSjH30
                         SQL = SQL & ",J404404 = " & Val(ary(16)) / 100000
                         SQL = SQL & ",J404504 = " & Val(ary(17))
                         SQL = SQL & ",J400105 = '" & SqlStr(ary(18)) & "'"
-                        SQL = SQL & ",J400205 = '" & SqlStr(If(B5区分.Trim <> "", B5区分.Substring(0, 2), "")) & "'"
-                        SQL = SQL & ",J400305 = '" & SqlStr(If(B5区分.Trim <> "", B5区分.Substring(2, 2), "")) & "'"
-                        SQL = SQL & ",J400405 = '" & SqlStr(If(B5区分.Trim <> "", B5区分.Substring(4, 2), "")) & "'"
+                        SQL = SQL & ",J400205 = '" & SqlStr(If(B5区分.Trim <> "", Mid(B5区分, 1, 2), "")) & "'"
+                        SQL = SQL & ",J400305 = '" & SqlStr(If(B5区分.Trim <> "", Mid(B5区分, 3, 2), "")) & "'"
+                        SQL = SQL & ",J400405 = '" & SqlStr(If(B5区分.Trim <> "", Mid(B5区分, 5, 2), "")) & "'"
                         If NENDO.Trim <> "" And B5区分.Trim <> "" Then
                             SQL = SQL & ",J404005 = '" & SqlStr(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & SqlStr(B5区分.Trim) & "'")) & "'"
                         Else
@@ -216,9 +216,9 @@ Partial Public Class FPDCLASSjH30
                         SQL = SQL & ",J404405 = " & Val(ary(20)) / 100000
                         SQL = SQL & ",J404505 = " & Val(ary(21))
                         SQL = SQL & ",J400106 = '" & SqlStr(ary(22)) & "'"
-                        SQL = SQL & ",J400206 = '" & SqlStr(If(B6区分.Trim <> "", B6区分.Substring(0, 2), "")) & "'"
-                        SQL = SQL & ",J400306 = '" & SqlStr(If(B6区分.Trim <> "", B6区分.Substring(2, 2), "")) & "'"
-                        SQL = SQL & ",J400406 = '" & SqlStr(If(B6区分.Trim <> "", B6区分.Substring(4, 2), "")) & "'"
+                        SQL = SQL & ",J400206 = '" & SqlStr(If(B6区分.Trim <> "", Mid(B6区分, 1, 2), "")) & "'"
+                        SQL = SQL & ",J400306 = '" & SqlStr(If(B6区分.Trim <> "", Mid(B6区分, 3, 2), "")) & "'"
+                        SQL = SQL & ",J400406 = '" & SqlStr(If(B6区分.Trim <> "", Mid(B6区分, 5, 2), "")) & "'"
                         If NENDO.Trim <> "" And B6区分.Trim <> "" Then
                             SQL = SQL & ",J404006 = '" & SqlStr(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & SqlStr(B6区分.Trim) & "'")) & "'"
                         Else
@@ -228,9 +228,9 @@ Partial Public Class FPDCLASSjH30
                         SQL = SQL & ",J404406 = " & Val(ary(24)) / 100000
                         SQL = SQL & ",J404506 = " & Val(ary(25))
                         SQL = SQL & ",J400107 = '" & SqlStr(ary(26)) & "'"
-                        SQL = SQL & ",J400207 = '" & SqlStr(If(C区分.Trim <> "", C区分.Substring(0, 2), "")) & "'"
-                        SQL = SQL & ",J400307 = '" & SqlStr(If(C区分.Trim <> "", C区分.Substring(2, 2), "")) & "'"
-                        SQL = SQL & ",J400407 = '" & SqlStr(If(C区分.Trim <> "", C区分.Substring(4, 2), "")) & "'"
+                        SQL = SQL & ",J400207 = '" & SqlStr(If(C区分.Trim <> "", Mid(C区分, 1, 2), "")) & "'"
+                        SQL = SQL & ",J400307 = '" & SqlStr(If(C区分.Trim <> "", Mid(C区分, 3, 2), "")) & "'"
+                        SQL = SQL & ",J400407 = '" & SqlStr(If(C区分.Trim <> "", Mid(C区分, 5, 2), "")) & "'"
                         If NENDO.Trim <> "" And C区分.Trim <> "" Then
                             SQL = SQL & ",J404007 = '" & SqlStr(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & SqlStr(C区分.Trim) & "'")) & "'"
                         Else
@@ -407,9 +407,9 @@ Partial Public Class FPDCLASSjH30
                             SQL = SQL & "," & Val(JISYFDW2(8, i))
                             SQL = SQL & "," & Val(JISYFDW2(9, i))
                             SQL = SQL & ", '" & SqlStr(JISYFDW2(10, i)) & "'"
-                            SQL = SQL & ",'" & SqlStr(If(B1区分マスタ.Trim <> "", B1区分マスタ.Substring(0, 2), "")) & "'"
-                            SQL = SQL & ",'" & SqlStr(If(B1区分マスタ.Trim <> "", B1区分マスタ.Substring(2, 2), "")) & "'"
-                            SQL = SQL & ",'" & SqlStr(If(B1区分マスタ.Trim <> "", B1区分マスタ.Substring(4, 2), "")) & "'"
+                            SQL = SQL & ",'" & SqlStr(If(B1区分マスタ.Trim <> "", Mid(B1区分マスタ, 1, 2), "")) & "'"
+                            SQL = SQL & ",'" & SqlStr(If(B1区分マスタ.Trim <> "", Mid(B1区分マスタ, 3, 2), "")) & "'"
+                            SQL = SQL & ",'" & SqlStr(If(B1区分マスタ.Trim <> "", Mid(B1区分マスタ, 5, 2), "")) & "'"
                             If NENDO.Trim <> "" And B1区分マスタ.Trim <> "" Then
                                 SQL = SQL & ", '" & SqlStr(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & SqlStr(B1区分マスタ.Trim) & "'")) & "'"
                             Else
@@ -419,9 +419,9 @@ Partial Public Class FPDCLASSjH30
                             SQL = SQL & "," & Val(JISYFDW2(12, i)) / 100000
                             SQL = SQL & "," & Val(JISYFDW2(13, i))
                             SQL = SQL & ", '" & SqlStr(JISYFDW2(14, i)) & "'"
-                            SQL = SQL & ",'" & SqlStr(If(B2区分マスタ.Trim <> "", B2区分マスタ.Substring(0, 2), "")) & "'"
-                            SQL = SQL & ",'" & SqlStr(If(B2区分マスタ.Trim <> "", B2区分マスタ.Substring(2, 2), "")) & "'"
-                            SQL = SQL & ",'" & SqlStr(If(B2区分マスタ.Trim <> "", B2区分マスタ.Substring(4, 2), "")) & "'"
+                            SQL = SQL & ",'" & SqlStr(If(B2区分マスタ.Trim <> "", Mid(B2区分マスタ, 1, 2), "")) & "'"
+                            SQL = SQL & ",'" & SqlStr(If(B2区分マスタ.Trim <> "", Mid(B2区分マスタ, 3, 2), "")) & "'"
+                            SQL = SQL & ",'" & SqlStr(If(B2区分マスタ.Trim <> "", Mid(B2区分マスタ, 5, 2), "")) & "'"
                             If NENDO.Trim <> "" And B2区分マスタ.Trim <> "" Then
                                 SQL = SQL & ", '" & SqlStr(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & SqlStr(B2区分マスタ.Trim) & "'")) & "'"
                             Else
@@ -431,9 +431,9 @@ Partial Public Class FPDCLASSjH30
                             SQL = SQL & "," & Val(JISYFDW2(16, i)) / 100000
                             SQL = SQL & "," & Val(JISYFDW2(17, i))
                             SQL = SQL & ", '" & SqlStr(JISYFDW2(18, i)) & "'"
-                            SQL = SQL & ",'" & SqlStr(If(B3区分マスタ.Trim <> "", B3区分マスタ.Substring(0, 2), "")) & "'"
-                            SQL = SQL & ",'" & SqlStr(If(B3区分マスタ.Trim <> "", B3区分マスタ.Substring(2, 2), "")) & "'"
-                            SQL = SQL & ",'" & SqlStr(If(B3区分マスタ.Trim <> "", B3区分マスタ.Substring(4, 2), "")) & "'"
+                            SQL = SQL & ",'" & SqlStr(If(B3区分マスタ.Trim <> "", Mid(B3区分マスタ, 1, 2), "")) & "'"
+                            SQL = SQL & ",'" & SqlStr(If(B3区分マスタ.Trim <> "", Mid(B3区分マスタ, 3, 2), "")) & "'"
+                            SQL = SQL & ",'" & SqlStr(If(B3区分マスタ.Trim <> "", Mid(B3区分マスタ, 5, 2), "")) & "'"
                             If NENDO.Trim <> "" And B3区分マスタ.Trim <> "" Then
                                 SQL = SQL & ", '" & SqlStr(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & SqlStr(B3区分マスタ.Trim) & "'")) & "'"
                             Else
@@ -443,9 +443,9 @@ Partial Public Class FPDCLASSjH30
                             SQL = SQL & "," & Val(JISYFDW2(20, i)) / 100000
                             SQL = SQL & "," & Val(JISYFDW2(21, i))
                             SQL = SQL & ", '" & SqlStr(JISYFDW2(22, i)) & "'"
-                            SQL = SQL & ",'" & SqlStr(If(B4区分マスタ.Trim <> "", B4区分マスタ.Substring(0, 2), "")) & "'"
-                            SQL = SQL & ",'" & SqlStr(If(B4区分マスタ.Trim <> "", B4区分マスタ.Substring(2, 2), "")) & "'"
-                            SQL = SQL & ",'" & SqlStr(If(B4区分マスタ.Trim <> "", B4区分マスタ.Substring(4, 2), "")) & "'"
+                            SQL = SQL & ",'" & SqlStr(If(B4区分マスタ.Trim <> "", Mid(B4区分マスタ, 1, 2), "")) & "'"
+                            SQL = SQL & ",'" & SqlStr(If(B4区分マスタ.Trim <> "", Mid(B4区分マスタ, 3, 2), "")) & "'"
+                            SQL = SQL & ",'" & SqlStr(If(B4区分マスタ.Trim <> "", Mid(B4区分マスタ, 5, 2), "")) & "'"
                             If NENDO.Trim <> "" And B4区分マスタ.Trim <> "" Then
                                 SQL = SQL & ", '" & SqlStr(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & SqlStr(B4区分マスタ.Trim) & "'")) & "'"
                             Else
@@ -455,9 +455,9 @@ Partial Public Class FPDCLASSjH30
                             SQL = SQL & "," & Val(JISYFDW2(24, i)) / 100000
                             SQL = SQL & "," & Val(JISYFDW2(25, i))
                             SQL = SQL & ", '" & SqlStr(JISYFDW2(26, i)) & "'"
-                            SQL = SQL & ",'" & SqlStr(If(A区分.Trim <> "", A区分.Substring(0, 2), "")) & "'"
-                            SQL = SQL & ",'" & SqlStr(If(A区分.Trim <> "", A区分.Substring(2, 2), "")) & "'"
-                            SQL = SQL & ",'" & SqlStr(If(A区分.Trim <> "", A区分.Substring(4, 2), "")) & "'"
+                            SQL = SQL & ",'" & SqlStr(If(A区分.Trim <> "", Mid(A区分, 1, 2), "")) & "'"
+                            SQL = SQL & ",'" & SqlStr(If(A区分.Trim <> "", Mid(A区分, 3, 2), "")) & "'"
+                            SQL = SQL & ",'" & SqlStr(If(A区分.Trim <> "", Mid(A区分, 5, 2), "")) & "'"
                             If NENDO.Trim <> "" And A区分.Trim <> "" Then
                                 SQL = SQL & ", '" & SqlStr(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & SqlStr(A区分.Trim) & "'")) & "'"
                             Else
@@ -467,9 +467,9 @@ Partial Public Class FPDCLASSjH30
                             SQL = SQL & "," & Val(JISYFDW2(28, i)) / 100000
                             SQL = SQL & "," & Val(JISYFDW2(29, i))
                             SQL = SQL & ", '" & SqlStr(JISYFDW2(30, i)) & "'"
-                            SQL = SQL & ",'" & SqlStr(If(B5区分マスタ.Trim <> "", B5区分マスタ.Substring(0, 2), "")) & "'"
-                            SQL = SQL & ",'" & SqlStr(If(B5区分マスタ.Trim <> "", B5区分マスタ.Substring(2, 2), "")) & "'"
-                            SQL = SQL & ",'" & SqlStr(If(B5区分マスタ.Trim <> "", B5区分マスタ.Substring(4, 2), "")) & "'"
+                            SQL = SQL & ",'" & SqlStr(If(B5区分マスタ.Trim <> "", Mid(B5区分マスタ, 1, 2), "")) & "'"
+                            SQL = SQL & ",'" & SqlStr(If(B5区分マスタ.Trim <> "", Mid(B5区分マスタ, 3, 2), "")) & "'"
+                            SQL = SQL & ",'" & SqlStr(If(B5区分マスタ.Trim <> "", Mid(B5区分マスタ, 5, 2), "")) & "'"
                             If NENDO.Trim <> "" And B5区分マスタ.Trim <> "" Then
                                 SQL = SQL & ", '" & SqlStr(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & SqlStr(B5区分マスタ.Trim) & "'")) & "'"
                             Else
@@ -479,9 +479,9 @@ Partial Public Class FPDCLASSjH30
                             SQL = SQL & "," & Val(JISYFDW2(32, i)) / 100000
                             SQL = SQL & "," & Val(JISYFDW2(33, i))
                             SQL = SQL & ", '" & SqlStr(JISYFDW2(34, i)) & "'"
-                            SQL = SQL & ",'" & SqlStr(If(B6区分マスタ.Trim <> "", B6区分マスタ.Substring(0, 2), "")) & "'"
-                            SQL = SQL & ",'" & SqlStr(If(B6区分マスタ.Trim <> "", B6区分マスタ.Substring(2, 2), "")) & "'"
-                            SQL = SQL & ",'" & SqlStr(If(B6区分マスタ.Trim <> "", B6区分マスタ.Substring(4, 2), "")) & "'"
+                            SQL = SQL & ",'" & SqlStr(If(B6区分マスタ.Trim <> "", Mid(B6区分マスタ, 1, 2), "")) & "'"
+                            SQL = SQL & ",'" & SqlStr(If(B6区分マスタ.Trim <> "", Mid(B6区分マスタ, 3, 2), "")) & "'"
+                            SQL = SQL & ",'" & SqlStr(If(B6区分マスタ.Trim <> "", Mid(B6区分マスタ, 5, 2), "")) & "'"
                             If NENDO.Trim <> "" And B6区分マスタ.Trim <> "" Then
                                 SQL = SQL & ", '" & SqlStr(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & SqlStr(B6区分マスタ.Trim) & "'")) & "'"
                             Else
@@ -497,9 +497,9 @@ Partial Public Class FPDCLASSjH30
                             SQL = SQL & "," & Val(ary(0))
                             SQL = SQL & "," & Val(ary(1))
                             SQL = SQL & ", '" & SqlStr(ary(2)) & "'"
-                            SQL = SQL & ",'" & SqlStr(If(B1区分の再掲分.Trim <> "", B1区分の再掲分.Substring(0, 2), "")) & "'"
-                            SQL = SQL & ",'" & SqlStr(If(B1区分の再掲分.Trim <> "", B1区分の再掲分.Substring(2, 2), "")) & "'"
-                            SQL = SQL & ",'" & SqlStr(If(B1区分の再掲分.Trim <> "", B1区分の再掲分.Substring(4, 2), "")) & "'"
+                            SQL = SQL & ",'" & SqlStr(If(B1区分の再掲分.Trim <> "", Mid(B1区分の再掲分, 1, 2), "")) & "'"
+                            SQL = SQL & ",'" & SqlStr(If(B1区分の再掲分.Trim <> "", Mid(B1区分の再掲分, 3, 2), "")) & "'"
+                            SQL = SQL & ",'" & SqlStr(If(B1区分の再掲分.Trim <> "", Mid(B1区分の再掲分, 5, 2), "")) & "'"
                             If NENDO.Trim <> "" And B1区分の再掲分.Trim <> "" Then
                                 SQL = SQL & ", '" & SqlStr(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & SqlStr(B1区分の再掲分.Trim) & "'")) & "'"
                             Else
@@ -509,9 +509,9 @@ Partial Public Class FPDCLASSjH30
                             SQL = SQL & "," & Val(ary(4)) / 100000
                             SQL = SQL & "," & Val(ary(5))
                             SQL = SQL & ", '" & SqlStr(ary(6)) & "'"
-                            SQL = SQL & ",'" & SqlStr(If(B2区分の再掲分.Trim <> "", B2区分の再掲分.Substring(0, 2), "")) & "'"
-                            SQL = SQL & ",'" & SqlStr(If(B2区分の再掲分.Trim <> "", B2区分の再掲分.Substring(2, 2), "")) & "'"
-                            SQL = SQL & ",'" & SqlStr(If(B2区分の再掲分.Trim <> "", B2区分の再掲分.Substring(4, 2), "")) & "'"
+                            SQL = SQL & ",'" & SqlStr(If(B2区分の再掲分.Trim <> "", Mid(B2区分の再掲分, 1, 2), "")) & "'"
+                            SQL = SQL & ",'" & SqlStr(If(B2区分の再掲分.Trim <> "", Mid(B2区分の再掲分, 3, 2), "")) & "'"
+                            SQL = SQL & ",'" & SqlStr(If(B2区分の再掲分.Trim <> "", Mid(B2区分の再掲分, 5, 2), "")) & "'"
                             If NENDO.Trim <> "" And B2区分の再掲分.Trim <> "" Then
                                 SQL = SQL & ", '" & SqlStr(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & SqlStr(B2区分の再掲分.Trim) & "'")) & "'"
                             Else
@@ -521,9 +521,9 @@ Partial Public Class FPDCLASSjH30
                             SQL = SQL & "," & Val(ary(8)) / 100000
                             SQL = SQL & "," & Val(ary(9))
                             SQL = SQL & ", '" & SqlStr(ary(10)) & "'"
-                            SQL = SQL & ",'" & SqlStr(If(B3区分.Trim <> "", B3区分.Substring(0, 2), "")) & "'"
-                            SQL = SQL & ",'" & SqlStr(If(B3区分.Trim <> "", B3区分.Substring(2, 2), "")) & "'"
-                            SQL = SQL & ",'" & SqlStr(If(B3区分.Trim <> "", B3区分.Substring(4, 2), "")) & "'"
+                            SQL = SQL & ",'" & SqlStr(If(B3区分.Trim <> "", Mid(B3区分, 1, 2), "")) & "'"
+                            SQL = SQL & ",'" & SqlStr(If(B3区分.Trim <> "", Mid(B3区分, 3, 2), "")) & "'"
+                            SQL = SQL & ",'" & SqlStr(If(B3区分.Trim <> "", Mid(B3区分, 5, 2), "")) & "'"
                             If NENDO.Trim <> "" And B3区分.Trim <> "" Then
                                 SQL = SQL & ", '" & SqlStr(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & SqlStr(B3区分.Trim) & "'")) & "'"
                             Else
@@ -533,9 +533,9 @@ Partial Public Class FPDCLASSjH30
                             SQL = SQL & "," & Val(ary(12)) / 100000
                             SQL = SQL & "," & Val(ary(13))
                             SQL = SQL & ", '" & SqlStr(ary(14)) & "'"
-                            SQL = SQL & ",'" & SqlStr(If(B4区分.Trim <> "", B4区分.Substring(0, 2), "")) & "'"
-                            SQL = SQL & ",'" & SqlStr(If(B4区分.Trim <> "", B4区分.Substring(2, 2), "")) & "'"
-                            SQL = SQL & ",'" & SqlStr(If(B4区分.Trim <> "", B4区分.Substring(4, 2), "")) & "'"
+                            SQL = SQL & ",'" & SqlStr(If(B4区分.Trim <> "", Mid(B4区分, 1, 2), "")) & "'"
+                            SQL = SQL & ",'" & SqlStr(If(B4区分.Trim <> "", Mid(B4区分, 3, 2), "")) & "'"
+                            SQL = SQL & ",'" & SqlStr(If(B4区分.Trim <> "", Mid(B4区分, 5, 2), "")) & "'"
                             If NENDO.Trim <> "" And B4区分.Trim <> "" Then
                                 SQL = SQL & ", '" & SqlStr(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & SqlStr(B4区分.Trim) & "'")) & "'"
                             Else
@@ -545,9 +545,9 @@ Partial Public Class FPDCLASSjH30
                             SQL = SQL & "," & Val(ary(16)) / 100000
                             SQL = SQL & "," & Val(ary(17))
                             SQL = SQL & ", '" & SqlStr(ary(18)) & "'"
-                            SQL = SQL & ",'" & SqlStr(If(B5区分.Trim <> "", B5区分.Substring(0, 2), "")) & "'"
-                            SQL = SQL & ",'" & SqlStr(If(B5区分.Trim <> "", B5区分.Substring(2, 2), "")) & "'"
-                            SQL = SQL & ",'" & SqlStr(If(B5区分.Trim <> "", B5区分.Substring(4, 2), "")) & "'"
+                            SQL = SQL & ",'" & SqlStr(If(B5区分.Trim <> "", Mid(B5区分, 1, 2), "")) & "'"
+                            SQL = SQL & ",'" & SqlStr(If(B5区分.Trim <> "", Mid(B5区分, 3, 2), "")) & "'"
+                            SQL = SQL & ",'" & SqlStr(If(B5区分.Trim <> "", Mid(B5区分, 5, 2), "")) & "'"
                             If NENDO.Trim <> "" And B5区分.Trim <> "" Then
                                 SQL = SQL & ", '" & SqlStr(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & SqlStr(B5区分.Trim) & "'")) & "'"
                             Else
@@ -557,9 +557,9 @@ Partial Public Class FPDCLASSjH30
                             SQL = SQL & "," & Val(ary(20)) / 100000
                             SQL = SQL & "," & Val(ary(21))
                             SQL = SQL & ", '" & SqlStr(ary(22)) & "'"
-                            SQL = SQL & ",'" & SqlStr(If(B6区分.Trim <> "", B6区分.Substring(0, 2), "")) & "'"
-                            SQL = SQL & ",'" & SqlStr(If(B6区分.Trim <> "", B6区分.Substring(2, 2), "")) & "'"
-                            SQL = SQL & ",'" & SqlStr(If(B6区分.Trim <> "", B6区分.Substring(4, 2), "")) & "'"
+                            SQL = SQL & ",'" & SqlStr(If(B6区分.Trim <> "", Mid(B6区分, 1, 2), "")) & "'"
+                            SQL = SQL & ",'" & SqlStr(If(B6区分.Trim <> "", Mid(B6区分, 3, 2), "")) & "'"
+                            SQL = SQL & ",'" & SqlStr(If(B6区分.Trim <> "", Mid(B6区分, 5, 2), "")) & "'"
                             If NENDO.Trim <> "" And B6区分.Trim <> "" Then
                                 SQL = SQL & ", '" & SqlStr(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & SqlStr(B6区分.Trim) & "'")) & "'"
                             Else
@@ -569,9 +569,9 @@ Partial Public Class FPDCLASSjH30
                             SQL = SQL & "," & Val(ary(24)) / 100000
                             SQL = SQL & "," & Val(ary(25))
                             SQL = SQL & ", '" & SqlStr(ary(26)) & "'"
-                            SQL = SQL & ",'" & SqlStr(If(C区分.Trim <> "", C区分.Substring(0, 2), "")) & "'"
-                            SQL = SQL & ",'" & SqlStr(If(C区分.Trim <> "", C区分.Substring(2, 2), "")) & "'"
-                            SQL = SQL & ",'" & SqlStr(If(C区分.Trim <> "", C区分.Substring(4, 2), "")) & "'"
+                            SQL = SQL & ",'" & SqlStr(If(C区分.Trim <> "", Mid(C区分, 1, 2), "")) & "'"
+                            SQL = SQL & ",'" & SqlStr(If(C区分.Trim <> "", Mid(C区分, 3, 2), "")) & "'"
+                            SQL = SQL & ",'" & SqlStr(If(C区分.Trim <> "", Mid(C区分, 5, 2), "")) & "'"
                             If NENDO.Trim <> "" And C区分.Trim <> "" Then
                                 SQL = SQL & ", '" & SqlStr(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & SqlStr(C区分.Trim) & "'")) & "'"
                             Else

@@ -93,12 +93,12 @@ Partial Public Class FPDCLASSjH30
                         sSql = sSql & ",CHKKEY = '" & SqlText(s出力ID) & "'"
                         sSql = sSql & ",J200101 = '" & SqlText(JISYFDW2(8, i)) & "'"
                         ' A non-blank code is cut into three two-character parts, for example
-                        ' "112233" into "11", "22" and "33". It must be at least six characters
-                        ' long, or Substring throws. A Nothing code fails at .Trim with a
-                        ' NullReferenceException. Either error aborts the remaining records.
-                        sSql = sSql & ",J200201 = '" & SqlText(If(J屋内.Trim <> "", J屋内.Substring(0, 2), "")) & "'"
-                        sSql = sSql & ",J200301 = '" & SqlText(If(J屋内.Trim <> "", J屋内.Substring(2, 2), "")) & "'"
-                        sSql = sSql & ",J200401 = '" & SqlText(If(J屋内.Trim <> "", J屋内.Substring(4, 2), "")) & "'"
+                        ' "112233" into "11", "22" and "33". A shorter code gives shorter or
+                        ' empty parts. A Nothing code fails at .Trim with a
+                        ' NullReferenceException, which aborts the remaining records.
+                        sSql = sSql & ",J200201 = '" & SqlText(If(J屋内.Trim <> "", Mid(J屋内, 1, 2), "")) & "'"
+                        sSql = sSql & ",J200301 = '" & SqlText(If(J屋内.Trim <> "", Mid(J屋内, 3, 2), "")) & "'"
+                        sSql = sSql & ",J200401 = '" & SqlText(If(J屋内.Trim <> "", Mid(J屋内, 5, 2), "")) & "'"
                         If p西暦年.Trim <> "" And J屋内.Trim <> "" Then
                             ' The service name is looked up in 附表事業名 by NENDO, 区分=2 and the
                             ' trimmed code. NENDO in that table must hold the same text form as
@@ -116,9 +116,9 @@ Partial Public Class FPDCLASSjH30
                         sSql = sSql & ",J204401 = " & Val(JISYFDW2(10, i)) / 100000
                         sSql = sSql & ",J204501 = " & Val(JISYFDW2(11, i))
                         sSql = sSql & ",J200102 = '" & SqlText(JISYFDW2(12, i)) & "'"
-                        sSql = sSql & ",J200202 = '" & SqlText(If(J居宅.Trim <> "", J居宅.Substring(0, 2), "")) & "'"
-                        sSql = sSql & ",J200302 = '" & SqlText(If(J居宅.Trim <> "", J居宅.Substring(2, 2), "")) & "'"
-                        sSql = sSql & ",J200402 = '" & SqlText(If(J居宅.Trim <> "", J居宅.Substring(4, 2), "")) & "'"
+                        sSql = sSql & ",J200202 = '" & SqlText(If(J居宅.Trim <> "", Mid(J居宅, 1, 2), "")) & "'"
+                        sSql = sSql & ",J200302 = '" & SqlText(If(J居宅.Trim <> "", Mid(J居宅, 3, 2), "")) & "'"
+                        sSql = sSql & ",J200402 = '" & SqlText(If(J居宅.Trim <> "", Mid(J居宅, 5, 2), "")) & "'"
                         If p西暦年.Trim <> "" And J居宅.Trim <> "" Then
                             sSql = sSql & ",J204002 = '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & s年度 & "' AND 区分=2 AND CD='" & SqlText(J居宅.Trim) & "'")) & "'"
                         Else
@@ -128,9 +128,9 @@ Partial Public Class FPDCLASSjH30
                         sSql = sSql & ",J204402 = " & Val(JISYFDW2(14, i)) / 100000
                         sSql = sSql & ",J204502 = " & Val(JISYFDW2(15, i))
                         sSql = sSql & ",J200103 = '" & SqlText(JISYFDW2(16, i)) & "'"
-                        sSql = sSql & ",J200203 = '" & SqlText(If(J小規多機能.Trim <> "", J小規多機能.Substring(0, 2), "")) & "'"
-                        sSql = sSql & ",J200303 = '" & SqlText(If(J小規多機能.Trim <> "", J小規多機能.Substring(2, 2), "")) & "'"
-                        sSql = sSql & ",J200403 = '" & SqlText(If(J小規多機能.Trim <> "", J小規多機能.Substring(4, 2), "")) & "'"
+                        sSql = sSql & ",J200203 = '" & SqlText(If(J小規多機能.Trim <> "", Mid(J小規多機能, 1, 2), "")) & "'"
+                        sSql = sSql & ",J200303 = '" & SqlText(If(J小規多機能.Trim <> "", Mid(J小規多機能, 3, 2), "")) & "'"
+                        sSql = sSql & ",J200403 = '" & SqlText(If(J小規多機能.Trim <> "", Mid(J小規多機能, 5, 2), "")) & "'"
                         If p西暦年.Trim <> "" And J小規多機能.Trim <> "" Then
                             sSql = sSql & ",J204003 = '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & s年度 & "' AND 区分=2 AND CD='" & SqlText(J小規多機能.Trim) & "'")) & "'"
                         Else
@@ -140,9 +140,9 @@ Partial Public Class FPDCLASSjH30
                         sSql = sSql & ",J204403 = " & Val(JISYFDW2(18, i)) / 100000
                         sSql = sSql & ",J204503 = " & Val(JISYFDW2(19, i))
                         sSql = sSql & ",J200104 = '" & SqlText(JISYFDW2(20, i)) & "'"
-                        sSql = sSql & ",J200204 = '" & SqlText(If(J認知症共用.Trim <> "", J認知症共用.Substring(0, 2), "")) & "'"
-                        sSql = sSql & ",J200304 = '" & SqlText(If(J認知症共用.Trim <> "", J認知症共用.Substring(2, 2), "")) & "'"
-                        sSql = sSql & ",J200404 = '" & SqlText(If(J認知症共用.Trim <> "", J認知症共用.Substring(4, 2), "")) & "'"
+                        sSql = sSql & ",J200204 = '" & SqlText(If(J認知症共用.Trim <> "", Mid(J認知症共用, 1, 2), "")) & "'"
+                        sSql = sSql & ",J200304 = '" & SqlText(If(J認知症共用.Trim <> "", Mid(J認知症共用, 3, 2), "")) & "'"
+                        sSql = sSql & ",J200404 = '" & SqlText(If(J認知症共用.Trim <> "", Mid(J認知症共用, 5, 2), "")) & "'"
                         If p西暦年.Trim <> "" And J認知症共用.Trim <> "" Then
                             sSql = sSql & ",J204004 = '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & s年度 & "' AND 区分=2 AND CD='" & SqlText(J認知症共用.Trim) & "'")) & "'"
                         Else
@@ -152,9 +152,9 @@ Partial Public Class FPDCLASSjH30
                         sSql = sSql & ",J204404 = " & Val(JISYFDW2(22, i)) / 100000
                         sSql = sSql & ",J204504 = " & Val(JISYFDW2(23, i))
                         sSql = sSql & ",J200105 = '" & SqlText(JISYFDW2(24, i)) & "'"
-                        sSql = sSql & ",J200205 = '" & SqlText(If(J特定屋内.Trim <> "", J特定屋内.Substring(0, 2), "")) & "'"
-                        sSql = sSql & ",J200305 = '" & SqlText(If(J特定屋内.Trim <> "", J特定屋内.Substring(2, 2), "")) & "'"
-                        sSql = sSql & ",J200405 = '" & SqlText(If(J特定屋内.Trim <> "", J特定屋内.Substring(4, 2), "")) & "'"
+                        sSql = sSql & ",J200205 = '" & SqlText(If(J特定屋内.Trim <> "", Mid(J特定屋内, 1, 2), "")) & "'"
+                        sSql = sSql & ",J200305 = '" & SqlText(If(J特定屋内.Trim <> "", Mid(J特定屋内, 3, 2), "")) & "'"
+                        sSql = sSql & ",J200405 = '" & SqlText(If(J特定屋内.Trim <> "", Mid(J特定屋内, 5, 2), "")) & "'"
                         If p西暦年.Trim <> "" And J特定屋内.Trim <> "" Then
                             sSql = sSql & ",J204005 = '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & s年度 & "' AND 区分=2 AND CD='" & SqlText(J特定屋内.Trim) & "'")) & "'"
                         Else
@@ -164,9 +164,9 @@ Partial Public Class FPDCLASSjH30
                         sSql = sSql & ",J204405 = " & Val(JISYFDW2(26, i)) / 100000
                         sSql = sSql & ",J204505 = " & Val(JISYFDW2(27, i))
                         sSql = sSql & ",J200106 = '" & SqlText(JISYFDW2(28, i)) & "'"
-                        sSql = sSql & ",J200206 = '" & SqlText(If(J地域密着.Trim <> "", J地域密着.Substring(0, 2), "")) & "'"
-                        sSql = sSql & ",J200306 = '" & SqlText(If(J地域密着.Trim <> "", J地域密着.Substring(2, 2), "")) & "'"
-                        sSql = sSql & ",J200406 = '" & SqlText(If(J地域密着.Trim <> "", J地域密着.Substring(4, 2), "")) & "'"
+                        sSql = sSql & ",J200206 = '" & SqlText(If(J地域密着.Trim <> "", Mid(J地域密着, 1, 2), "")) & "'"
+                        sSql = sSql & ",J200306 = '" & SqlText(If(J地域密着.Trim <> "", Mid(J地域密着, 3, 2), "")) & "'"
+                        sSql = sSql & ",J200406 = '" & SqlText(If(J地域密着.Trim <> "", Mid(J地域密着, 5, 2), "")) & "'"
                         If p西暦年.Trim <> "" And J地域密着.Trim <> "" Then
                             sSql = sSql & ",J204006 = '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & s年度 & "' AND 区分=2 AND CD='" & SqlText(J地域密着.Trim) & "'")) & "'"
                         Else
@@ -176,9 +176,9 @@ Partial Public Class FPDCLASSjH30
                         sSql = sSql & ",J204406 = " & Val(JISYFDW2(30, i)) / 100000
                         sSql = sSql & ",J204506 = " & Val(JISYFDW2(31, i))
                         sSql = sSql & ",J200107 = '" & SqlText(JISYFDW2(32, i)) & "'"
-                        sSql = sSql & ",J200207 = '" & SqlText(If(J夜間対応.Trim <> "", J夜間対応.Substring(0, 2), "")) & "'"
-                        sSql = sSql & ",J200307 = '" & SqlText(If(J夜間対応.Trim <> "", J夜間対応.Substring(2, 2), "")) & "'"
-                        sSql = sSql & ",J200407 = '" & SqlText(If(J夜間対応.Trim <> "", J夜間対応.Substring(4, 2), "")) & "'"
+                        sSql = sSql & ",J200207 = '" & SqlText(If(J夜間対応.Trim <> "", Mid(J夜間対応, 1, 2), "")) & "'"
+                        sSql = sSql & ",J200307 = '" & SqlText(If(J夜間対応.Trim <> "", Mid(J夜間対応, 3, 2), "")) & "'"
+                        sSql = sSql & ",J200407 = '" & SqlText(If(J夜間対応.Trim <> "", Mid(J夜間対応, 5, 2), "")) & "'"
                         If p西暦年.Trim <> "" And J夜間対応.Trim <> "" Then
                             sSql = sSql & ",J204007 = '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & s年度 & "' AND 区分=2 AND CD='" & SqlText(J夜間対応.Trim) & "'")) & "'"
                         Else
@@ -188,9 +188,9 @@ Partial Public Class FPDCLASSjH30
                         sSql = sSql & ",J204407 = " & Val(JISYFDW2(34, i)) / 100000
                         sSql = sSql & ",J204507 = " & Val(JISYFDW2(35, i))
                         sSql = sSql & ",J200108 = '" & SqlText(JISYFDW2(36, i)) & "'"
-                        sSql = sSql & ",J200208 = '" & SqlText(If(J予防居宅.Trim <> "", J予防居宅.Substring(0, 2), "")) & "'"
-                        sSql = sSql & ",J200308 = '" & SqlText(If(J予防居宅.Trim <> "", J予防居宅.Substring(2, 2), "")) & "'"
-                        sSql = sSql & ",J200408 = '" & SqlText(If(J予防居宅.Trim <> "", J予防居宅.Substring(4, 2), "")) & "'"
+                        sSql = sSql & ",J200208 = '" & SqlText(If(J予防居宅.Trim <> "", Mid(J予防居宅, 1, 2), "")) & "'"
+                        sSql = sSql & ",J200308 = '" & SqlText(If(J予防居宅.Trim <> "", Mid(J予防居宅, 3, 2), "")) & "'"
+                        sSql = sSql & ",J200408 = '" & SqlText(If(J予防居宅.Trim <> "", Mid(J予防居宅, 5, 2), "")) & "'"
                         If p西暦年.Trim <> "" And J予防居宅.Trim <> "" Then
                             sSql = sSql & ",J204008 = '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & s年度 & "' AND 区分=2 AND CD='" & SqlText(J予防居宅.Trim) & "'")) & "'"
                         Else
@@ -200,9 +200,9 @@ Partial Public Class FPDCLASSjH30
                         sSql = sSql & ",J204408 = " & Val(JISYFDW2(38, i)) / 100000
                         sSql = sSql & ",J204508 = " & Val(JISYFDW2(39, i))
                         sSql = sSql & ",J200109 = '" & SqlText(JISYFDW2(40, i)) & "'"
-                        sSql = sSql & ",J200209 = '" & SqlText(If(J予防小規.Trim <> "", J予防小規.Substring(0, 2), "")) & "'"
-                        sSql = sSql & ",J200309 = '" & SqlText(If(J予防小規.Trim <> "", J予防小規.Substring(2, 2), "")) & "'"
-                        sSql = sSql & ",J200409 = '" & SqlText(If(J予防小規.Trim <> "", J予防小規.Substring(4, 2), "")) & "'"
+                        sSql = sSql & ",J200209 = '" & SqlText(If(J予防小規.Trim <> "", Mid(J予防小規, 1, 2), "")) & "'"
+                        sSql = sSql & ",J200309 = '" & SqlText(If(J予防小規.Trim <> "", Mid(J予防小規, 3, 2), "")) & "'"
+                        sSql = sSql & ",J200409 = '" & SqlText(If(J予防小規.Trim <> "", Mid(J予防小規, 5, 2), "")) & "'"
                         If p西暦年.Trim <> "" And J予防小規.Trim <> "" Then
                             sSql = sSql & ",J204009 = '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & s年度 & "' AND 区分=2 AND CD='" & SqlText(J予防小規.Trim) & "'")) & "'"
                         Else
@@ -410,9 +410,9 @@ Partial Public Class FPDCLASSjH30
                             sSql = sSql & "," & gDIV
                             sSql = sSql & ",'" & SqlText(s出力ID) & "'"
                             sSql = sSql & ", '" & SqlText(JISYFDW2(8, i)) & "'"
-                            sSql = sSql & ",'" & SqlText(If(J屋内.Trim <> "", J屋内.Substring(0, 2), "")) & "'"
-                            sSql = sSql & ",'" & SqlText(If(J屋内.Trim <> "", J屋内.Substring(2, 2), "")) & "'"
-                            sSql = sSql & ",'" & SqlText(If(J屋内.Trim <> "", J屋内.Substring(4, 2), "")) & "'"
+                            sSql = sSql & ",'" & SqlText(If(J屋内.Trim <> "", Mid(J屋内, 1, 2), "")) & "'"
+                            sSql = sSql & ",'" & SqlText(If(J屋内.Trim <> "", Mid(J屋内, 3, 2), "")) & "'"
+                            sSql = sSql & ",'" & SqlText(If(J屋内.Trim <> "", Mid(J屋内, 5, 2), "")) & "'"
                             If p西暦年.Trim <> "" And J屋内.Trim <> "" Then
                                 sSql = sSql & ", '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & s年度 & "' AND 区分=2 AND CD='" & SqlText(J屋内.Trim) & "'")) & "'"
                             Else
@@ -422,9 +422,9 @@ Partial Public Class FPDCLASSjH30
                             sSql = sSql & "," & Val(JISYFDW2(10, i)) / 100000
                             sSql = sSql & "," & Val(JISYFDW2(11, i))
                             sSql = sSql & ", '" & SqlText(JISYFDW2(12, i)) & "'"
-                            sSql = sSql & ",'" & SqlText(If(J居宅.Trim <> "", J居宅.Substring(0, 2), "")) & "'"
-                            sSql = sSql & ",'" & SqlText(If(J居宅.Trim <> "", J居宅.Substring(2, 2), "")) & "'"
-                            sSql = sSql & ",'" & SqlText(If(J居宅.Trim <> "", J居宅.Substring(4, 2), "")) & "'"
+                            sSql = sSql & ",'" & SqlText(If(J居宅.Trim <> "", Mid(J居宅, 1, 2), "")) & "'"
+                            sSql = sSql & ",'" & SqlText(If(J居宅.Trim <> "", Mid(J居宅, 3, 2), "")) & "'"
+                            sSql = sSql & ",'" & SqlText(If(J居宅.Trim <> "", Mid(J居宅, 5, 2), "")) & "'"
                             If p西暦年.Trim <> "" And J居宅.Trim <> "" Then
                                 sSql = sSql & ", '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & s年度 & "' AND 区分=2 AND CD='" & SqlText(J居宅.Trim) & "'")) & "'"
                             Else
@@ -434,9 +434,9 @@ Partial Public Class FPDCLASSjH30
                             sSql = sSql & "," & Val(JISYFDW2(14, i)) / 100000
                             sSql = sSql & "," & Val(JISYFDW2(15, i))
                             sSql = sSql & ", '" & SqlText(JISYFDW2(16, i)) & "'"
-                            sSql = sSql & ",'" & SqlText(If(J小規多機能.Trim <> "", J小規多機能.Substring(0, 2), "")) & "'"
-                            sSql = sSql & ",'" & SqlText(If(J小規多機能.Trim <> "", J小規多機能.Substring(2, 2), "")) & "'"
-                            sSql = sSql & ",'" & SqlText(If(J小規多機能.Trim <> "", J小規多機能.Substring(4, 2), "")) & "'"
+                            sSql = sSql & ",'" & SqlText(If(J小規多機能.Trim <> "", Mid(J小規多機能, 1, 2), "")) & "'"
+                            sSql = sSql & ",'" & SqlText(If(J小規多機能.Trim <> "", Mid(J小規多機能, 3, 2), "")) & "'"
+                            sSql = sSql & ",'" & SqlText(If(J小規多機能.Trim <> "", Mid(J小規多機能, 5, 2), "")) & "'"
                             If p西暦年.Trim <> "" And J小規多機能.Trim <> "" Then
                                 sSql = sSql & ", '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & s年度 & "' AND 区分=2 AND CD='" & SqlText(J小規多機能.Trim) & "'")) & "'"
                             Else
@@ -446,9 +446,9 @@ Partial Public Class FPDCLASSjH30
                             sSql = sSql & "," & Val(JISYFDW2(18, i)) / 100000
                             sSql = sSql & "," & Val(JISYFDW2(19, i))
                             sSql = sSql & ", '" & SqlText(JISYFDW2(20, i)) & "'"
-                            sSql = sSql & ",'" & SqlText(If(J認知症共用.Trim <> "", J認知症共用.Substring(0, 2), "")) & "'"
-                            sSql = sSql & ",'" & SqlText(If(J認知症共用.Trim <> "", J認知症共用.Substring(2, 2), "")) & "'"
-                            sSql = sSql & ",'" & SqlText(If(J認知症共用.Trim <> "", J認知症共用.Substring(4, 2), "")) & "'"
+                            sSql = sSql & ",'" & SqlText(If(J認知症共用.Trim <> "", Mid(J認知症共用, 1, 2), "")) & "'"
+                            sSql = sSql & ",'" & SqlText(If(J認知症共用.Trim <> "", Mid(J認知症共用, 3, 2), "")) & "'"
+                            sSql = sSql & ",'" & SqlText(If(J認知症共用.Trim <> "", Mid(J認知症共用, 5, 2), "")) & "'"
                             If p西暦年.Trim <> "" And J認知症共用.Trim <> "" Then
                                 sSql = sSql & ", '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & s年度 & "' AND 区分=2 AND CD='" & SqlText(J認知症共用.Trim) & "'")) & "'"
                             Else
@@ -458,9 +458,9 @@ Partial Public Class FPDCLASSjH30
                             sSql = sSql & "," & Val(JISYFDW2(22, i)) / 100000
                             sSql = sSql & "," & Val(JISYFDW2(23, i))
                             sSql = sSql & ", '" & SqlText(JISYFDW2(24, i)) & "'"
-                            sSql = sSql & ",'" & SqlText(If(J特定屋内.Trim <> "", J特定屋内.Substring(0, 2), "")) & "'"
-                            sSql = sSql & ",'" & SqlText(If(J特定屋内.Trim <> "", J特定屋内.Substring(2, 2), "")) & "'"
-                            sSql = sSql & ",'" & SqlText(If(J特定屋内.Trim <> "", J特定屋内.Substring(4, 2), "")) & "'"
+                            sSql = sSql & ",'" & SqlText(If(J特定屋内.Trim <> "", Mid(J特定屋内, 1, 2), "")) & "'"
+                            sSql = sSql & ",'" & SqlText(If(J特定屋内.Trim <> "", Mid(J特定屋内, 3, 2), "")) & "'"
+                            sSql = sSql & ",'" & SqlText(If(J特定屋内.Trim <> "", Mid(J特定屋内, 5, 2), "")) & "'"
                             If p西暦年.Trim <> "" And J特定屋内.Trim <> "" Then
                                 sSql = sSql & ", '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & s年度 & "' AND 区分=2 AND CD='" & SqlText(J特定屋内.Trim) & "'")) & "'"
                             Else
@@ -470,9 +470,9 @@ Partial Public Class FPDCLASSjH30
                             sSql = sSql & "," & Val(JISYFDW2(26, i)) / 100000
                             sSql = sSql & "," & Val(JISYFDW2(27, i))
                             sSql = sSql & ", '" & SqlText(JISYFDW2(28, i)) & "'"
-                            sSql = sSql & ",'" & SqlText(If(J地域密着.Trim <> "", J地域密着.Substring(0, 2), "")) & "'"
-                            sSql = sSql & ",'" & SqlText(If(J地域密着.Trim <> "", J地域密着.Substring(2, 2), "")) & "'"
-                            sSql = sSql & ",'" & SqlText(If(J地域密着.Trim <> "", J地域密着.Substring(4, 2), "")) & "'"
+                            sSql = sSql & ",'" & SqlText(If(J地域密着.Trim <> "", Mid(J地域密着, 1, 2), "")) & "'"
+                            sSql = sSql & ",'" & SqlText(If(J地域密着.Trim <> "", Mid(J地域密着, 3, 2), "")) & "'"
+                            sSql = sSql & ",'" & SqlText(If(J地域密着.Trim <> "", Mid(J地域密着, 5, 2), "")) & "'"
                             If p西暦年.Trim <> "" And J地域密着.Trim <> "" Then
                                 sSql = sSql & ", '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & s年度 & "' AND 区分=2 AND CD='" & SqlText(J地域密着.Trim) & "'")) & "'"
                             Else
@@ -482,9 +482,9 @@ Partial Public Class FPDCLASSjH30
                             sSql = sSql & "," & Val(JISYFDW2(30, i)) / 100000
                             sSql = sSql & "," & Val(JISYFDW2(31, i))
                             sSql = sSql & ", '" & SqlText(JISYFDW2(32, i)) & "'"
-                            sSql = sSql & ",'" & SqlText(If(J夜間対応.Trim <> "", J夜間対応.Substring(0, 2), "")) & "'"
-                            sSql = sSql & ",'" & SqlText(If(J夜間対応.Trim <> "", J夜間対応.Substring(2, 2), "")) & "'"
-                            sSql = sSql & ",'" & SqlText(If(J夜間対応.Trim <> "", J夜間対応.Substring(4, 2), "")) & "'"
+                            sSql = sSql & ",'" & SqlText(If(J夜間対応.Trim <> "", Mid(J夜間対応, 1, 2), "")) & "'"
+                            sSql = sSql & ",'" & SqlText(If(J夜間対応.Trim <> "", Mid(J夜間対応, 3, 2), "")) & "'"
+                            sSql = sSql & ",'" & SqlText(If(J夜間対応.Trim <> "", Mid(J夜間対応, 5, 2), "")) & "'"
                             If p西暦年.Trim <> "" And J夜間対応.Trim <> "" Then
                                 sSql = sSql & ", '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & s年度 & "' AND 区分=2 AND CD='" & SqlText(J夜間対応.Trim) & "'")) & "'"
                             Else
@@ -494,9 +494,9 @@ Partial Public Class FPDCLASSjH30
                             sSql = sSql & "," & Val(JISYFDW2(34, i)) / 100000
                             sSql = sSql & "," & Val(JISYFDW2(35, i))
                             sSql = sSql & ", '" & SqlText(JISYFDW2(36, i)) & "'"
-                            sSql = sSql & ",'" & SqlText(If(J予防居宅.Trim <> "", J予防居宅.Substring(0, 2), "")) & "'"
-                            sSql = sSql & ",'" & SqlText(If(J予防居宅.Trim <> "", J予防居宅.Substring(2, 2), "")) & "'"
-                            sSql = sSql & ",'" & SqlText(If(J予防居宅.Trim <> "", J予防居宅.Substring(4, 2), "")) & "'"
+                            sSql = sSql & ",'" & SqlText(If(J予防居宅.Trim <> "", Mid(J予防居宅, 1, 2), "")) & "'"
+                            sSql = sSql & ",'" & SqlText(If(J予防居宅.Trim <> "", Mid(J予防居宅, 3, 2), "")) & "'"
+                            sSql = sSql & ",'" & SqlText(If(J予防居宅.Trim <> "", Mid(J予防居宅, 5, 2), "")) & "'"
                             If p西暦年.Trim <> "" And J予防居宅.Trim <> "" Then
                                 sSql = sSql & ", '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & s年度 & "' AND 区分=2 AND CD='" & SqlText(J予防居宅.Trim) & "'")) & "'"
                             Else
@@ -506,9 +506,9 @@ Partial Public Class FPDCLASSjH30
                             sSql = sSql & "," & Val(JISYFDW2(38, i)) / 100000
                             sSql = sSql & "," & Val(JISYFDW2(39, i))
                             sSql = sSql & ", '" & SqlText(JISYFDW2(40, i)) & "'"
-                            sSql = sSql & ",'" & SqlText(If(J予防小規.Trim <> "", J予防小規.Substring(0, 2), "")) & "'"
-                            sSql = sSql & ",'" & SqlText(If(J予防小規.Trim <> "", J予防小規.Substring(2, 2), "")) & "'"
-                            sSql = sSql & ",'" & SqlText(If(J予防小規.Trim <> "", J予防小規.Substring(4, 2), "")) & "'"
+                            sSql = sSql & ",'" & SqlText(If(J予防小規.Trim <> "", Mid(J予防小規, 1, 2), "")) & "'"
+                            sSql = sSql & ",'" & SqlText(If(J予防小規.Trim <> "", Mid(J予防小規, 3, 2), "")) & "'"
+                            sSql = sSql & ",'" & SqlText(If(J予防小規.Trim <> "", Mid(J予防小規, 5, 2), "")) & "'"
                             If p西暦年.Trim <> "" And J予防小規.Trim <> "" Then
                                 sSql = sSql & ", '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & s年度 & "' AND 区分=2 AND CD='" & SqlText(J予防小規.Trim) & "'")) & "'"
                             Else

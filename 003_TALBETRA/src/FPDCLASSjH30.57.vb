@@ -46,12 +46,12 @@ Partial Public Class FPDCLASSjH30
                         wSQL &= ",HCD = " & Val(JISYFDW2(2, ix)).ToString("000")    '保険者番号
                         wSQL &= ",DIV = " & CStr(2)                             '確定区分
                         wSQL &= ",CHKKEY = '" & wCHKKEY & "'"
-                        wSQL &= ",J200101 = '" & JISYFDW2(8, ix) & "'" '１年齢計1システムコード
-                        wSQL &= ",J200201 = '" & If(w年齢計1名称.Trim <> "", w年齢計1名称.Substring(0, 2), "") & "'" '１年齢計1中分類
-                        wSQL &= ",J200301 = '" & If(w年齢計1名称.Trim <> "", w年齢計1名称.Substring(2, 2), "") & "'" '１年齢計1細分類
-                        wSQL &= ",J200401 = '" & If(w年齢計1名称.Trim <> "", w年齢計1名称.Substring(4, 2), "") & "'" '１年齢計1内訳
+                        wSQL &= ",J200101 = '" & Replace(JISYFDW2(8, ix), "'", "''") & "'" '１年齢計1システムコード
+                        wSQL &= ",J200201 = '" & If(w年齢計1名称.Trim <> "", Mid(w年齢計1名称, 1, 2).Replace("'", "''"), "") & "'" '１年齢計1中分類
+                        wSQL &= ",J200301 = '" & If(w年齢計1名称.Trim <> "", Mid(w年齢計1名称, 3, 2).Replace("'", "''"), "") & "'" '１年齢計1細分類
+                        wSQL &= ",J200401 = '" & If(w年齢計1名称.Trim <> "", Mid(w年齢計1名称, 5, 2).Replace("'", "''"), "") & "'" '１年齢計1内訳
                         If w年度.Trim <> "" And w年齢計1名称.Trim <> "" Then
-                            wSQL &= ",J204001 = '" & Refer("附表事業名", "中名称", "NENDO='" & a年度 & "' AND 区分=2 AND CD='" & w年齢計1名称.Trim & "'") & "'" '１年齢計1事業名２桁
+                            wSQL &= ",J204001 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & a年度 & "' AND 区分=2 AND CD='" & w年齢計1名称.Trim.Replace("'", "''") & "'"), "'", "''") & "'" '１年齢計1事業名２桁
                         Else
                             wSQL &= ",J204001 = ''" '１年齢計1事業名２桁
                         End If
@@ -59,12 +59,12 @@ Partial Public Class FPDCLASSjH30
                         wSQL &= ",J204401 = " & (Val(JISYFDW2(10, ix)) / 100000) '１年齢計1給付額
                         wSQL &= ",J204501 = " & Val(JISYFDW2(11, ix))     '１年齢計1件数
 
-                        wSQL &= ",J200102 = '" & JISYFDW2(12, ix) & "'" '１年齢計2システムコード
-                        wSQL &= ",J200202 = '" & If(w年齢計2名称.Trim <> "", w年齢計2名称.Substring(0, 2), "") & "'" '１年齢計2中分類
-                        wSQL &= ",J200302 = '" & If(w年齢計2名称.Trim <> "", w年齢計2名称.Substring(2, 2), "") & "'" '１年齢計2細分類
-                        wSQL &= ",J200402 = '" & If(w年齢計2名称.Trim <> "", w年齢計2名称.Substring(4, 2), "") & "'" '１年齢計2内訳
+                        wSQL &= ",J200102 = '" & Replace(JISYFDW2(12, ix), "'", "''") & "'" '１年齢計2システムコード
+                        wSQL &= ",J200202 = '" & If(w年齢計2名称.Trim <> "", Mid(w年齢計2名称, 1, 2).Replace("'", "''"), "") & "'" '１年齢計2中分類
+                        wSQL &= ",J200302 = '" & If(w年齢計2名称.Trim <> "", Mid(w年齢計2名称, 3, 2).Replace("'", "''"), "") & "'" '１年齢計2細分類
+                        wSQL &= ",J200402 = '" & If(w年齢計2名称.Trim <> "", Mid(w年齢計2名称, 5, 2).Replace("'", "''"), "") & "'" '１年齢計2内訳
                         If w年度.Trim <> "" And w年齢計2名称.Trim <> "" Then
-                            wSQL &= ",J204002 = '" & Refer("附表事業名", "中名称", "NENDO='" & a年度 & "' AND 区分=2 AND CD='" & w年齢計2名称.Trim & "'") & "'" '１年齢計2事業名２桁
+                            wSQL &= ",J204002 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & a年度 & "' AND 区分=2 AND CD='" & w年齢計2名称.Trim.Replace("'", "''") & "'"), "'", "''") & "'" '１年齢計2事業名２桁
                         Else
                             wSQL &= ",J204002 = ''" '１年齢計2事業名２桁
                         End If
@@ -72,12 +72,12 @@ Partial Public Class FPDCLASSjH30
                         wSQL &= ",J204402 = " & (Val(JISYFDW2(14, ix)) / 100000)   '１年齢計2給付額
                         wSQL &= ",J204502 = " & Val(JISYFDW2(15, ix))      '１年齢計2件数
 
-                        wSQL &= ",J200103 = '" & JISYFDW2(16, ix) & "'" '１年齢計3システムコード
-                        wSQL &= ",J200203 = '" & If(w年齢計3名称.Trim <> "", w年齢計3名称.Substring(0, 2), "") & "'" '１年齢計3中分類
-                        wSQL &= ",J200303 = '" & If(w年齢計3名称.Trim <> "", w年齢計3名称.Substring(2, 2), "") & "'" '１年齢計3細分類
-                        wSQL &= ",J200403 = '" & If(w年齢計3名称.Trim <> "", w年齢計3名称.Substring(4, 2), "") & "'" '１年齢計3内訳
+                        wSQL &= ",J200103 = '" & Replace(JISYFDW2(16, ix), "'", "''") & "'" '１年齢計3システムコード
+                        wSQL &= ",J200203 = '" & If(w年齢計3名称.Trim <> "", Mid(w年齢計3名称, 1, 2).Replace("'", "''"), "") & "'" '１年齢計3中分類
+                        wSQL &= ",J200303 = '" & If(w年齢計3名称.Trim <> "", Mid(w年齢計3名称, 3, 2).Replace("'", "''"), "") & "'" '１年齢計3細分類
+                        wSQL &= ",J200403 = '" & If(w年齢計3名称.Trim <> "", Mid(w年齢計3名称, 5, 2).Replace("'", "''"), "") & "'" '１年齢計3内訳
                         If w年度.Trim <> "" And w年齢計3名称.Trim <> "" Then
-                            wSQL &= ",J204003 = '" & Refer("附表事業名", "中名称", "NENDO='" & a年度 & "' AND 区分=2 AND CD='" & w年齢計3名称.Trim & "'") & "'" '１年齢計3事業名２桁
+                            wSQL &= ",J204003 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & a年度 & "' AND 区分=2 AND CD='" & w年齢計3名称.Trim.Replace("'", "''") & "'"), "'", "''") & "'" '１年齢計3事業名２桁
                         Else
                             wSQL &= ",J204003 = ''" '１年齢計3事業名２桁
                         End If
@@ -85,12 +85,12 @@ Partial Public Class FPDCLASSjH30
                         wSQL &= ",J204403 = " & (Val(JISYFDW2(18, ix)) / 100000)   '１年齢計3給付額
                         wSQL &= ",J204503 = " & Val(JISYFDW2(19, ix))      '１年齢計3件数
 
-                        wSQL &= ",J200104 = '" & JISYFDW2(20, ix) & "'" '１年齢計4システムコード
-                        wSQL &= ",J200204 = '" & If(w年齢計4名称.Trim <> "", w年齢計4名称.Substring(0, 2), "") & "'" '１年齢計4中分類
-                        wSQL &= ",J200304 = '" & If(w年齢計4名称.Trim <> "", w年齢計4名称.Substring(2, 2), "") & "'" '１年齢計4細分類
-                        wSQL &= ",J200404 = '" & If(w年齢計4名称.Trim <> "", w年齢計4名称.Substring(4, 2), "") & "'" '１年齢計4内訳
+                        wSQL &= ",J200104 = '" & Replace(JISYFDW2(20, ix), "'", "''") & "'" '１年齢計4システムコード
+                        wSQL &= ",J200204 = '" & If(w年齢計4名称.Trim <> "", Mid(w年齢計4名称, 1, 2).Replace("'", "''"), "") & "'" '１年齢計4中分類
+                        wSQL &= ",J200304 = '" & If(w年齢計4名称.Trim <> "", Mid(w年齢計4名称, 3, 2).Replace("'", "''"), "") & "'" '１年齢計4細分類
+                        wSQL &= ",J200404 = '" & If(w年齢計4名称.Trim <> "", Mid(w年齢計4名称, 5, 2).Replace("'", "''"), "") & "'" '１年齢計4内訳
                         If w年度.Trim <> "" And w年齢計4名称.Trim <> "" Then
-                            wSQL &= ",J204004 = '" & Refer("附表事業名", "中名称", "NENDO='" & a年度 & "' AND 区分=2 AND CD='" & w年齢計4名称.Trim & "'") & "'" '１年齢計4事業名２桁
+                            wSQL &= ",J204004 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & a年度 & "' AND 区分=2 AND CD='" & w年齢計4名称.Trim.Replace("'", "''") & "'"), "'", "''") & "'" '１年齢計4事業名２桁
                         Else
                             wSQL &= ",J204004 = ''" '１年齢計4事業名２桁
                         End If
@@ -98,12 +98,12 @@ Partial Public Class FPDCLASSjH30
                         wSQL &= ",J204404 = " & (Val(JISYFDW2(22, ix)) / 100000)   '１年齢計4給付額
                         wSQL &= ",J204504 = " & Val(JISYFDW2(23, ix))      '１年齢計4件数
 
-                        wSQL &= ",J200105 = '" & JISYFDW2(24, ix) & "'" '１年齢計5システムコード
-                        wSQL &= ",J200205 = '" & If(w年齢計5名称.Trim <> "", w年齢計5名称.Substring(0, 2), "") & "'" '１年齢計5中分類
-                        wSQL &= ",J200305 = '" & If(w年齢計5名称.Trim <> "", w年齢計5名称.Substring(2, 2), "") & "'" '１年齢計5細分類
-                        wSQL &= ",J200405 = '" & If(w年齢計5名称.Trim <> "", w年齢計5名称.Substring(4, 2), "") & "'" '１年齢計5内訳
+                        wSQL &= ",J200105 = '" & Replace(JISYFDW2(24, ix), "'", "''") & "'" '１年齢計5システムコード
+                        wSQL &= ",J200205 = '" & If(w年齢計5名称.Trim <> "", Mid(w年齢計5名称, 1, 2).Replace("'", "''"), "") & "'" '１年齢計5中分類
+                        wSQL &= ",J200305 = '" & If(w年齢計5名称.Trim <> "", Mid(w年齢計5名称, 3, 2).Replace("'", "''"), "") & "'" '１年齢計5細分類
+                        wSQL &= ",J200405 = '" & If(w年齢計5名称.Trim <> "", Mid(w年齢計5名称, 5, 2).Replace("'", "''"), "") & "'" '１年齢計5内訳
                         If w年度.Trim <> "" And w年齢計5名称.Trim <> "" Then
-                            wSQL &= ",J204005 = '" & Refer("附表事業名", "中名称", "NENDO='" & a年度 & "' AND 区分=2 AND CD='" & w年齢計5名称.Trim & "'") & "'" '１年齢計5事業名２桁
+                            wSQL &= ",J204005 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & a年度 & "' AND 区分=2 AND CD='" & w年齢計5名称.Trim.Replace("'", "''") & "'"), "'", "''") & "'" '１年齢計5事業名２桁
                         Else
                             wSQL &= ",J204005 = ''" '１年齢計5事業名２桁
                         End If
@@ -111,12 +111,12 @@ Partial Public Class FPDCLASSjH30
                         wSQL &= ",J204405 = " & (Val(JISYFDW2(26, ix)) / 100000)   '１年齢計5給付額
                         wSQL &= ",J204505 = " & Val(JISYFDW2(27, ix))      '１年齢計5件数
 
-                        wSQL &= ",J200106 = '" & JISYFDW2(28, ix) & "'" '１年齢計6システムコード
-                        wSQL &= ",J200206 = '" & If(w年齢計6名称.Trim <> "", w年齢計6名称.Substring(0, 2), "") & "'" '１年齢計6中分類
-                        wSQL &= ",J200306 = '" & If(w年齢計6名称.Trim <> "", w年齢計6名称.Substring(2, 2), "") & "'" '１年齢計6細分類
-                        wSQL &= ",J200406 = '" & If(w年齢計6名称.Trim <> "", w年齢計6名称.Substring(4, 2), "") & "'" '１年齢計6内訳
+                        wSQL &= ",J200106 = '" & Replace(JISYFDW2(28, ix), "'", "''") & "'" '１年齢計6システムコード
+                        wSQL &= ",J200206 = '" & If(w年齢計6名称.Trim <> "", Mid(w年齢計6名称, 1, 2).Replace("'", "''"), "") & "'" '１年齢計6中分類
+                        wSQL &= ",J200306 = '" & If(w年齢計6名称.Trim <> "", Mid(w年齢計6名称, 3, 2).Replace("'", "''"), "") & "'" '１年齢計6細分類
+                        wSQL &= ",J200406 = '" & If(w年齢計6名称.Trim <> "", Mid(w年齢計6名称, 5, 2).Replace("'", "''"), "") & "'" '１年齢計6内訳
                         If w年度.Trim <> "" And w年齢計6名称.Trim <> "" Then
-                            wSQL &= ",J204006 = '" & Refer("附表事業名", "中名称", "NENDO='" & a年度 & "' AND 区分=2 AND CD='" & w年齢計6名称.Trim & "'") & "'" '１年齢計6事業名２桁
+                            wSQL &= ",J204006 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & a年度 & "' AND 区分=2 AND CD='" & w年齢計6名称.Trim.Replace("'", "''") & "'"), "'", "''") & "'" '１年齢計6事業名２桁
                         Else
                             wSQL &= ",J204006 = ''" '１年齢計6事業名２桁
                         End If
@@ -124,12 +124,12 @@ Partial Public Class FPDCLASSjH30
                         wSQL &= ",J204406 = " & (Val(JISYFDW2(30, ix)) / 100000)   '１年齢計6給付額
                         wSQL &= ",J204506 = " & Val(JISYFDW2(31, ix))      '１年齢計6件数
 
-                        wSQL &= ",J200107 = '" & JISYFDW2(32, ix) & "'" '１年齢計7システムコード
-                        wSQL &= ",J200207 = '" & If(w年齢計7名称.Trim <> "", w年齢計7名称.Substring(0, 2), "") & "'" '１年齢計7中分類
-                        wSQL &= ",J200307 = '" & If(w年齢計7名称.Trim <> "", w年齢計7名称.Substring(2, 2), "") & "'" '１年齢計7細分類
-                        wSQL &= ",J200407 = '" & If(w年齢計7名称.Trim <> "", w年齢計7名称.Substring(4, 2), "") & "'" '１年齢計7内訳
+                        wSQL &= ",J200107 = '" & Replace(JISYFDW2(32, ix), "'", "''") & "'" '１年齢計7システムコード
+                        wSQL &= ",J200207 = '" & If(w年齢計7名称.Trim <> "", Mid(w年齢計7名称, 1, 2).Replace("'", "''"), "") & "'" '１年齢計7中分類
+                        wSQL &= ",J200307 = '" & If(w年齢計7名称.Trim <> "", Mid(w年齢計7名称, 3, 2).Replace("'", "''"), "") & "'" '１年齢計7細分類
+                        wSQL &= ",J200407 = '" & If(w年齢計7名称.Trim <> "", Mid(w年齢計7名称, 5, 2).Replace("'", "''"), "") & "'" '１年齢計7内訳
                         If w年度.Trim <> "" And w年齢計7名称.Trim <> "" Then
-                            wSQL &= ",J204007 = '" & Refer("附表事業名", "中名称", "NENDO='" & a年度 & "' AND 区分=2 AND CD='" & w年齢計7名称.Trim & "'") & "'" '１年齢計7事業名２桁
+                            wSQL &= ",J204007 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & a年度 & "' AND 区分=2 AND CD='" & w年齢計7名称.Trim.Replace("'", "''") & "'"), "'", "''") & "'" '１年齢計7事業名２桁
                         Else
                             wSQL &= ",J204007 = ''" '１年齢計7事業名２桁
                         End If
@@ -137,12 +137,12 @@ Partial Public Class FPDCLASSjH30
                         wSQL &= ",J204407 = " & (Val(JISYFDW2(34, ix)) / 100000)   '１年齢計7給付額
                         wSQL &= ",J204507 = " & Val(JISYFDW2(35, ix))      '１年齢計7件数
 
-                        wSQL &= ",J200108 = '" & JISYFDW2(36, ix) & "'" '１年齢計8システムコード
-                        wSQL &= ",J200208 = '" & If(w年齢計8名称.Trim <> "", w年齢計8名称.Substring(0, 2), "") & "'" '１年齢計8中分類
-                        wSQL &= ",J200308 = '" & If(w年齢計8名称.Trim <> "", w年齢計8名称.Substring(2, 2), "") & "'" '１年齢計8細分類
-                        wSQL &= ",J200408 = '" & If(w年齢計8名称.Trim <> "", w年齢計8名称.Substring(4, 2), "") & "'" '１年齢計8内訳
+                        wSQL &= ",J200108 = '" & Replace(JISYFDW2(36, ix), "'", "''") & "'" '１年齢計8システムコード
+                        wSQL &= ",J200208 = '" & If(w年齢計8名称.Trim <> "", Mid(w年齢計8名称, 1, 2).Replace("'", "''"), "") & "'" '１年齢計8中分類
+                        wSQL &= ",J200308 = '" & If(w年齢計8名称.Trim <> "", Mid(w年齢計8名称, 3, 2).Replace("'", "''"), "") & "'" '１年齢計8細分類
+                        wSQL &= ",J200408 = '" & If(w年齢計8名称.Trim <> "", Mid(w年齢計8名称, 5, 2).Replace("'", "''"), "") & "'" '１年齢計8内訳
                         If w年度.Trim <> "" And w年齢計8名称.Trim <> "" Then
-                            wSQL &= ",J204008 = '" & Refer("附表事業名", "中名称", "NENDO='" & a年度 & "' AND 区分=2 AND CD='" & w年齢計8名称.Trim & "'") & "'" '１年齢計8事業名２桁
+                            wSQL &= ",J204008 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & a年度 & "' AND 区分=2 AND CD='" & w年齢計8名称.Trim.Replace("'", "''") & "'"), "'", "''") & "'" '１年齢計8事業名２桁
                         Else
                             wSQL &= ",J204008 = ''" '１年齢計8事業名２桁
                         End If
@@ -150,12 +150,12 @@ Partial Public Class FPDCLASSjH30
                         wSQL &= ",J204408 = " & (Val(JISYFDW2(38, ix)) / 100000)   '１年齢計8給付額
                         wSQL &= ",J204508 = " & Val(JISYFDW2(39, ix))      '１年齢計8件数
 
-                        wSQL &= ",J200109 = '" & JISYFDW2(40, ix) & "'" '１年齢計9システムコード
-                        wSQL &= ",J200209 = '" & If(w年齢計9名称.Trim <> "", w年齢計9名称.Substring(0, 2), "") & "'" '１年齢計9中分類
-                        wSQL &= ",J200309 = '" & If(w年齢計9名称.Trim <> "", w年齢計9名称.Substring(2, 2), "") & "'" '１年齢計9細分類
-                        wSQL &= ",J200409 = '" & If(w年齢計9名称.Trim <> "", w年齢計9名称.Substring(4, 2), "") & "'" '１年齢計9内訳
+                        wSQL &= ",J200109 = '" & Replace(JISYFDW2(40, ix), "'", "''") & "'" '１年齢計9システムコード
+                        wSQL &= ",J200209 = '" & If(w年齢計9名称.Trim <> "", Mid(w年齢計9名称, 1, 2).Replace("'", "''"), "") & "'" '１年齢計9中分類
+                        wSQL &= ",J200309 = '" & If(w年齢計9名称.Trim <> "", Mid(w年齢計9名称, 3, 2).Replace("'", "''"), "") & "'" '１年齢計9細分類
+                        wSQL &= ",J200409 = '" & If(w年齢計9名称.Trim <> "", Mid(w年齢計9名称, 5, 2).Replace("'", "''"), "") & "'" '１年齢計9内訳
                         If w年度.Trim <> "" And w年齢計9名称.Trim <> "" Then
-                            wSQL &= ",J204009 = '" & Refer("附表事業名", "中名称", "NENDO='" & a年度 & "' AND 区分=2 AND CD='" & w年齢計9名称.Trim & "'") & "'" '１年齢計9事業名２桁
+                            wSQL &= ",J204009 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & a年度 & "' AND 区分=2 AND CD='" & w年齢計9名称.Trim.Replace("'", "''") & "'"), "'", "''") & "'" '１年齢計9事業名２桁
                         Else
                             wSQL &= ",J204009 = ''" '１年齢計9事業名２桁
                         End If
@@ -275,12 +275,12 @@ Partial Public Class FPDCLASSjH30
                             wSQL &= "," & Val(JISYFDW2(2, ix)).ToString("000") '保険者番号
                             wSQL &= "," & CStr(2)    '確定区分
                             wSQL &= ",'" & wCHKKEY & "'"
-                            wSQL &= ", '" & JISYFDW2(8, ix) & "'"  '１COLUMN_NAME
-                            wSQL &= ",'" & If(w年齢計1名称.Trim <> "", w年齢計1名称.Substring(0, 2), "") & "'" '１中分類
-                            wSQL &= ",'" & If(w年齢計1名称.Trim <> "", w年齢計1名称.Substring(2, 2), "") & "'" '１細分類
-                            wSQL &= ",'" & If(w年齢計1名称.Trim <> "", w年齢計1名称.Substring(4, 2), "") & "'" '１内訳
+                            wSQL &= ", '" & Replace(JISYFDW2(8, ix), "'", "''") & "'"  '１COLUMN_NAME
+                            wSQL &= ",'" & If(w年齢計1名称.Trim <> "", Mid(w年齢計1名称, 1, 2).Replace("'", "''"), "") & "'" '１中分類
+                            wSQL &= ",'" & If(w年齢計1名称.Trim <> "", Mid(w年齢計1名称, 3, 2).Replace("'", "''"), "") & "'" '１細分類
+                            wSQL &= ",'" & If(w年齢計1名称.Trim <> "", Mid(w年齢計1名称, 5, 2).Replace("'", "''"), "") & "'" '１内訳
                             If w年度.Trim <> "" And w年齢計1名称.Trim <> "" Then
-                                wSQL &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & a年度 & "' AND 区分=2 AND CD='" & w年齢計1名称.Trim & "'") & "'" '１事業名2桁
+                                wSQL &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & a年度 & "' AND 区分=2 AND CD='" & w年齢計1名称.Trim.Replace("'", "''") & "'"), "'", "''") & "'" '１事業名2桁
                             Else
                                 wSQL &= ",''" '１事業名2桁
                             End If
@@ -288,12 +288,12 @@ Partial Public Class FPDCLASSjH30
                             wSQL &= "," & (Val(JISYFDW2(10, ix)) / 100000) '１給付額
                             wSQL &= "," & Val(JISYFDW2(11, ix)) '１件数
 
-                            wSQL &= ", '" & JISYFDW2(12, ix) & "'"  '１COLUMN_NAME
-                            wSQL &= ",'" & If(w年齢計2名称.Trim <> "", w年齢計2名称.Substring(0, 2), "") & "'" '１中分類
-                            wSQL &= ",'" & If(w年齢計2名称.Trim <> "", w年齢計2名称.Substring(2, 2), "") & "'" '１細分類
-                            wSQL &= ",'" & If(w年齢計2名称.Trim <> "", w年齢計2名称.Substring(4, 2), "") & "'" '１内訳
+                            wSQL &= ", '" & Replace(JISYFDW2(12, ix), "'", "''") & "'"  '１COLUMN_NAME
+                            wSQL &= ",'" & If(w年齢計2名称.Trim <> "", Mid(w年齢計2名称, 1, 2).Replace("'", "''"), "") & "'" '１中分類
+                            wSQL &= ",'" & If(w年齢計2名称.Trim <> "", Mid(w年齢計2名称, 3, 2).Replace("'", "''"), "") & "'" '１細分類
+                            wSQL &= ",'" & If(w年齢計2名称.Trim <> "", Mid(w年齢計2名称, 5, 2).Replace("'", "''"), "") & "'" '１内訳
                             If w年度.Trim <> "" And w年齢計2名称.Trim <> "" Then
-                                wSQL &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & a年度 & "' AND 区分=2 AND CD='" & w年齢計2名称.Trim & "'") & "'" '１事業名2桁
+                                wSQL &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & a年度 & "' AND 区分=2 AND CD='" & w年齢計2名称.Trim.Replace("'", "''") & "'"), "'", "''") & "'" '１事業名2桁
                             Else
                                 wSQL &= ",''" '１事業名2桁
                             End If
@@ -301,12 +301,12 @@ Partial Public Class FPDCLASSjH30
                             wSQL &= "," & (Val(JISYFDW2(14, ix)) / 100000) '１給付額
                             wSQL &= "," & Val(JISYFDW2(15, ix)) '１件数
 
-                            wSQL &= ", '" & JISYFDW2(16, ix) & "'"  '１COLUMN_NAME
-                            wSQL &= ",'" & If(w年齢計3名称.Trim <> "", w年齢計3名称.Substring(0, 2), "") & "'" '１中分類
-                            wSQL &= ",'" & If(w年齢計3名称.Trim <> "", w年齢計3名称.Substring(2, 2), "") & "'" '１細分類
-                            wSQL &= ",'" & If(w年齢計3名称.Trim <> "", w年齢計3名称.Substring(4, 2), "") & "'" '１内訳
+                            wSQL &= ", '" & Replace(JISYFDW2(16, ix), "'", "''") & "'"  '１COLUMN_NAME
+                            wSQL &= ",'" & If(w年齢計3名称.Trim <> "", Mid(w年齢計3名称, 1, 2).Replace("'", "''"), "") & "'" '１中分類
+                            wSQL &= ",'" & If(w年齢計3名称.Trim <> "", Mid(w年齢計3名称, 3, 2).Replace("'", "''"), "") & "'" '１細分類
+                            wSQL &= ",'" & If(w年齢計3名称.Trim <> "", Mid(w年齢計3名称, 5, 2).Replace("'", "''"), "") & "'" '１内訳
                             If w年度.Trim <> "" And w年齢計3名称.Trim <> "" Then
-                                wSQL &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & a年度 & "' AND 区分=2 AND CD='" & w年齢計3名称.Trim & "'") & "'" '１事業名2桁
+                                wSQL &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & a年度 & "' AND 区分=2 AND CD='" & w年齢計3名称.Trim.Replace("'", "''") & "'"), "'", "''") & "'" '１事業名2桁
                             Else
                                 wSQL &= ",''" '１事業名2桁
                             End If
@@ -314,12 +314,12 @@ Partial Public Class FPDCLASSjH30
                             wSQL &= "," & (Val(JISYFDW2(18, ix)) / 100000) '１給付額
                             wSQL &= "," & Val(JISYFDW2(19, ix)) '１件数
 
-                            wSQL &= ", '" & JISYFDW2(20, ix) & "'"  '１COLUMN_NAME
-                            wSQL &= ",'" & If(w年齢計4名称.Trim <> "", w年齢計4名称.Substring(0, 2), "") & "'" '１中分類
-                            wSQL &= ",'" & If(w年齢計4名称.Trim <> "", w年齢計4名称.Substring(2, 2), "") & "'" '１細分類
-                            wSQL &= ",'" & If(w年齢計4名称.Trim <> "", w年齢計4名称.Substring(4, 2), "") & "'" '１内訳
+                            wSQL &= ", '" & Replace(JISYFDW2(20, ix), "'", "''") & "'"  '１COLUMN_NAME
+                            wSQL &= ",'" & If(w年齢計4名称.Trim <> "", Mid(w年齢計4名称, 1, 2).Replace("'", "''"), "") & "'" '１中分類
+                            wSQL &= ",'" & If(w年齢計4名称.Trim <> "", Mid(w年齢計4名称, 3, 2).Replace("'", "''"), "") & "'" '１細分類
+                            wSQL &= ",'" & If(w年齢計4名称.Trim <> "", Mid(w年齢計4名称, 5, 2).Replace("'", "''"), "") & "'" '１内訳
                             If w年度.Trim <> "" And w年齢計4名称.Trim <> "" Then
-                                wSQL &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & a年度 & "' AND 区分=2 AND CD='" & w年齢計4名称.Trim & "'") & "'" '１事業名2桁
+                                wSQL &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & a年度 & "' AND 区分=2 AND CD='" & w年齢計4名称.Trim.Replace("'", "''") & "'"), "'", "''") & "'" '１事業名2桁
                             Else
                                 wSQL &= ",''" '１事業名2桁
                             End If
@@ -327,12 +327,12 @@ Partial Public Class FPDCLASSjH30
                             wSQL &= "," & (Val(JISYFDW2(22, ix)) / 100000) '１給付額
                             wSQL &= "," & Val(JISYFDW2(23, ix)) '１件数
 
-                            wSQL &= ", '" & JISYFDW2(24, ix) & "'"  '１COLUMN_NAME
-                            wSQL &= ",'" & If(w年齢計5名称.Trim <> "", w年齢計5名称.Substring(0, 2), "") & "'" '１中分類
-                            wSQL &= ",'" & If(w年齢計5名称.Trim <> "", w年齢計5名称.Substring(2, 2), "") & "'" '１細分類
-                            wSQL &= ",'" & If(w年齢計5名称.Trim <> "", w年齢計5名称.Substring(4, 2), "") & "'" '１内訳
+                            wSQL &= ", '" & Replace(JISYFDW2(24, ix), "'", "''") & "'"  '１COLUMN_NAME
+                            wSQL &= ",'" & If(w年齢計5名称.Trim <> "", Mid(w年齢計5名称, 1, 2).Replace("'", "''"), "") & "'" '１中分類
+                            wSQL &= ",'" & If(w年齢計5名称.Trim <> "", Mid(w年齢計5名称, 3, 2).Replace("'", "''"), "") & "'" '１細分類
+                            wSQL &= ",'" & If(w年齢計5名称.Trim <> "", Mid(w年齢計5名称, 5, 2).Replace("'", "''"), "") & "'" '１内訳
                             If w年度.Trim <> "" And w年齢計5名称.Trim <> "" Then
-                                wSQL &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & a年度 & "' AND 区分=2 AND CD='" & w年齢計5名称.Trim & "'") & "'" '１事業名2桁
+                                wSQL &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & a年度 & "' AND 区分=2 AND CD='" & w年齢計5名称.Trim.Replace("'", "''") & "'"), "'", "''") & "'" '１事業名2桁
                             Else
                                 wSQL &= ",''" '１事業名2桁
                             End If
@@ -340,12 +340,12 @@ Partial Public Class FPDCLASSjH30
                             wSQL &= "," & (Val(JISYFDW2(26, ix)) / 100000) '１給付額
                             wSQL &= "," & Val(JISYFDW2(27, ix)) '１件数
 
-                            wSQL &= ", '" & JISYFDW2(28, ix) & "'"  '１COLUMN_NAME
-                            wSQL &= ",'" & If(w年齢計6名称.Trim <> "", w年齢計6名称.Substring(0, 2), "") & "'" '１中分類
-                            wSQL &= ",'" & If(w年齢計6名称.Trim <> "", w年齢計6名称.Substring(2, 2), "") & "'" '１細分類
-                            wSQL &= ",'" & If(w年齢計6名称.Trim <> "", w年齢計6名称.Substring(4, 2), "") & "'" '１内訳
+                            wSQL &= ", '" & Replace(JISYFDW2(28, ix), "'", "''") & "'"  '１COLUMN_NAME
+                            wSQL &= ",'" & If(w年齢計6名称.Trim <> "", Mid(w年齢計6名称, 1, 2).Replace("'", "''"), "") & "'" '１中分類
+                            wSQL &= ",'" & If(w年齢計6名称.Trim <> "", Mid(w年齢計6名称, 3, 2).Replace("'", "''"), "") & "'" '１細分類
+                            wSQL &= ",'" & If(w年齢計6名称.Trim <> "", Mid(w年齢計6名称, 5, 2).Replace("'", "''"), "") & "'" '１内訳
                             If w年度.Trim <> "" And w年齢計6名称.Trim <> "" Then
-                                wSQL &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & a年度 & "' AND 区分=2 AND CD='" & w年齢計6名称.Trim & "'") & "'" '１事業名2桁
+                                wSQL &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & a年度 & "' AND 区分=2 AND CD='" & w年齢計6名称.Trim.Replace("'", "''") & "'"), "'", "''") & "'" '１事業名2桁
                             Else
                                 wSQL &= ",''" '１事業名2桁
                             End If
@@ -353,12 +353,12 @@ Partial Public Class FPDCLASSjH30
                             wSQL &= "," & (Val(JISYFDW2(30, ix)) / 100000) '１給付額
                             wSQL &= "," & Val(JISYFDW2(31, ix)) '１件数
 
-                            wSQL &= ", '" & JISYFDW2(32, ix) & "'"  '１COLUMN_NAME
-                            wSQL &= ",'" & If(w年齢計7名称.Trim <> "", w年齢計7名称.Substring(0, 2), "") & "'" '１中分類
-                            wSQL &= ",'" & If(w年齢計7名称.Trim <> "", w年齢計7名称.Substring(2, 2), "") & "'" '１細分類
-                            wSQL &= ",'" & If(w年齢計7名称.Trim <> "", w年齢計7名称.Substring(4, 2), "") & "'" '１内訳
+                            wSQL &= ", '" & Replace(JISYFDW2(32, ix), "'", "''") & "'"  '１COLUMN_NAME
+                            wSQL &= ",'" & If(w年齢計7名称.Trim <> "", Mid(w年齢計7名称, 1, 2).Replace("'", "''"), "") & "'" '１中分類
+                            wSQL &= ",'" & If(w年齢計7名称.Trim <> "", Mid(w年齢計7名称, 3, 2).Replace("'", "''"), "") & "'" '１細分類
+                            wSQL &= ",'" & If(w年齢計7名称.Trim <> "", Mid(w年齢計7名称, 5, 2).Replace("'", "''"), "") & "'" '１内訳
                             If w年度.Trim <> "" And w年齢計7名称.Trim <> "" Then
-                                wSQL &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & a年度 & "' AND 区分=2 AND CD='" & w年齢計7名称.Trim & "'") & "'" '１事業名2桁
+                                wSQL &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & a年度 & "' AND 区分=2 AND CD='" & w年齢計7名称.Trim.Replace("'", "''") & "'"), "'", "''") & "'" '１事業名2桁
                             Else
                                 wSQL &= ",''" '１事業名2桁
                             End If
@@ -366,12 +366,12 @@ Partial Public Class FPDCLASSjH30
                             wSQL &= "," & (Val(JISYFDW2(34, ix)) / 100000) '１給付額
                             wSQL &= "," & Val(JISYFDW2(35, ix)) '１件数
 
-                            wSQL &= ", '" & JISYFDW2(36, ix) & "'"  '１COLUMN_NAME
-                            wSQL &= ",'" & If(w年齢計8名称.Trim <> "", w年齢計8名称.Substring(0, 2), "") & "'" '１中分類
-                            wSQL &= ",'" & If(w年齢計8名称.Trim <> "", w年齢計8名称.Substring(2, 2), "") & "'" '１細分類
-                            wSQL &= ",'" & If(w年齢計8名称.Trim <> "", w年齢計8名称.Substring(4, 2), "") & "'" '１内訳
+                            wSQL &= ", '" & Replace(JISYFDW2(36, ix), "'", "''") & "'"  '１COLUMN_NAME
+                            wSQL &= ",'" & If(w年齢計8名称.Trim <> "", Mid(w年齢計8名称, 1, 2).Replace("'", "''"), "") & "'" '１中分類
+                            wSQL &= ",'" & If(w年齢計8名称.Trim <> "", Mid(w年齢計8名称, 3, 2).Replace("'", "''"), "") & "'" '１細分類
+                            wSQL &= ",'" & If(w年齢計8名称.Trim <> "", Mid(w年齢計8名称, 5, 2).Replace("'", "''"), "") & "'" '１内訳
                             If w年度.Trim <> "" And w年齢計8名称.Trim <> "" Then
-                                wSQL &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & a年度 & "' AND 区分=2 AND CD='" & w年齢計8名称.Trim & "'") & "'" '１事業名2桁
+                                wSQL &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & a年度 & "' AND 区分=2 AND CD='" & w年齢計8名称.Trim.Replace("'", "''") & "'"), "'", "''") & "'" '１事業名2桁
                             Else
                                 wSQL &= ",''" '１事業名2桁
                             End If
@@ -379,12 +379,12 @@ Partial Public Class FPDCLASSjH30
                             wSQL &= "," & (Val(JISYFDW2(38, ix)) / 100000) '１給付額
                             wSQL &= "," & Val(JISYFDW2(39, ix)) '１件数
 
-                            wSQL &= ", '" & JISYFDW2(40, ix) & "'"  '１COLUMN_NAME
-                            wSQL &= ",'" & If(w年齢計9名称.Trim <> "", w年齢計9名称.Substring(0, 2), "") & "'" '１中分類
-                            wSQL &= ",'" & If(w年齢計9名称.Trim <> "", w年齢計9名称.Substring(2, 2), "") & "'" '１細分類
-                            wSQL &= ",'" & If(w年齢計9名称.Trim <> "", w年齢計9名称.Substring(4, 2), "") & "'" '１内訳
+                            wSQL &= ", '" & Replace(JISYFDW2(40, ix), "'", "''") & "'"  '１COLUMN_NAME
+                            wSQL &= ",'" & If(w年齢計9名称.Trim <> "", Mid(w年齢計9名称, 1, 2).Replace("'", "''"), "") & "'" '１中分類
+                            wSQL &= ",'" & If(w年齢計9名称.Trim <> "", Mid(w年齢計9名称, 3, 2).Replace("'", "''"), "") & "'" '１細分類
+                            wSQL &= ",'" & If(w年齢計9名称.Trim <> "", Mid(w年齢計9名称, 5, 2).Replace("'", "''"), "") & "'" '１内訳
                             If w年度.Trim <> "" And w年齢計9名称.Trim <> "" Then
-                                wSQL &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & a年度 & "' AND 区分=2 AND CD='" & w年齢計9名称.Trim & "'") & "'" '１事業名2桁
+                                wSQL &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & a年度 & "' AND 区分=2 AND CD='" & w年齢計9名称.Trim.Replace("'", "''") & "'"), "'", "''") & "'" '１事業名2桁
                             Else
                                 wSQL &= ",''" '１事業名2桁
                             End If

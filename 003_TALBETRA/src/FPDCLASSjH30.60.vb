@@ -134,11 +134,11 @@ ByVal gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ As String) As Boolean
                         ' A non-blank code is cut into three two-character parts, so "123456"
                         ' gives 12, 34 and 56. The cut uses the untrimmed text, while the lookup
                         ' below uses the trimmed one. A non-blank code shorter than six characters
-                        ' makes Substring throw, which aborts the whole run. The same holds for
+                        ' gives shorter or empty parts. The same holds for
                         ' the six slots that follow.
-                        SS = SS & ",J200201 = '" & If(JIGNO.Trim() <> "", Replace(JIGNO.Substring(0, 2), "'", "''"), "") & "'"
-                        SS = SS & ",J200301 = '" & If(JIGNO.Trim() <> "", Replace(JIGNO.Substring(2, 2), "'", "''"), "") & "'"
-                        SS = SS & ",J200401 = '" & If(JIGNO.Trim() <> "", Replace(JIGNO.Substring(4, 2), "'", "''"), "") & "'"
+                        SS = SS & ",J200201 = '" & If(JIGNO.Trim() <> "", Replace(Mid(JIGNO, 1, 2), "'", "''"), "") & "'"
+                        SS = SS & ",J200301 = '" & If(JIGNO.Trim() <> "", Replace(Mid(JIGNO, 3, 2), "'", "''"), "") & "'"
+                        SS = SS & ",J200401 = '" & If(JIGNO.Trim() <> "", Replace(Mid(JIGNO, 5, 2), "'", "''"), "") & "'"
                         ' nendoStr is never blank, so only the code decides whether the project
                         ' name is looked up.
                         If nendoStr.Trim() <> "" And JIGNO.Trim() <> "" Then
@@ -154,11 +154,11 @@ ByVal gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ As String) As Boolean
                         SS = SS & ",J204401 = " & Val(JISYFDW2(12, cnt)) / 100000
                         SS = SS & ",J204501 = " & Val(JISYFDW2(13, cnt))
                         SS = SS & ",J200102 = '" & Replace(JISYFDW2(14, cnt), "'", "''") & "'"
-                        SS = SS & ",J200202 = '" & If(JIG_01.Trim() <> "", Replace(JIG_01.Substring(0, 2), "'", "''"), "") & "'"
-                        SS = SS & ",J200302 = '" & If(JIG_01.Trim() <> "", Replace(JIG_01.Substring(2, 2), "'", "''"), "") & "'"
-                        SS = SS & ",J200402 = '" & If(JIG_01.Trim() <> "", Replace(JIG_01.Substring(4, 2), "'", "''"), "") & "'"
+                        SS = SS & ",J200202 = '" & If(JIG_01.Trim() <> "", Replace(Mid(JIG_01, 1, 2), "'", "''"), "") & "'"
+                        SS = SS & ",J200302 = '" & If(JIG_01.Trim() <> "", Replace(Mid(JIG_01, 3, 2), "'", "''"), "") & "'"
+                        SS = SS & ",J200402 = '" & If(JIG_01.Trim() <> "", Replace(Mid(JIG_01, 5, 2), "'", "''"), "") & "'"
                         If nendoStr.Trim() <> "" And JIG_01.Trim() <> "" Then
-                            SS = SS & ",J204002 = '" & Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & Replace(JIG_01.Trim(), "'", "''") & "'") & "'"
+                            SS = SS & ",J204002 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & Replace(JIG_01.Trim(), "'", "''") & "'"), "'", "''") & "'"
                         Else
                             SS = SS & ",J204002 = ''"
                         End If
@@ -166,11 +166,11 @@ ByVal gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ As String) As Boolean
                         SS = SS & ",J204402 = " & Val(JISYFDW2(16, cnt)) / 100000
                         SS = SS & ",J204502 = " & Val(JISYFDW2(17, cnt))
                         SS = SS & ",J200103 = '" & Replace(JISYFDW2(18, cnt), "'", "''") & "'"
-                        SS = SS & ",J200203 = '" & If(JIG_02.Trim() <> "", Replace(JIG_02.Substring(0, 2), "'", "''"), "") & "'"
-                        SS = SS & ",J200303 = '" & If(JIG_02.Trim() <> "", Replace(JIG_02.Substring(2, 2), "'", "''"), "") & "'"
-                        SS = SS & ",J200403 = '" & If(JIG_02.Trim() <> "", Replace(JIG_02.Substring(4, 2), "'", "''"), "") & "'"
+                        SS = SS & ",J200203 = '" & If(JIG_02.Trim() <> "", Replace(Mid(JIG_02, 1, 2), "'", "''"), "") & "'"
+                        SS = SS & ",J200303 = '" & If(JIG_02.Trim() <> "", Replace(Mid(JIG_02, 3, 2), "'", "''"), "") & "'"
+                        SS = SS & ",J200403 = '" & If(JIG_02.Trim() <> "", Replace(Mid(JIG_02, 5, 2), "'", "''"), "") & "'"
                         If nendoStr.Trim() <> "" And JIG_02.Trim() <> "" Then
-                            SS = SS & ",J204003 = '" & Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & Replace(JIG_02.Trim(), "'", "''") & "'") & "'"
+                            SS = SS & ",J204003 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & Replace(JIG_02.Trim(), "'", "''") & "'"), "'", "''") & "'"
                         Else
                             SS = SS & ",J204003 = ''"
                         End If
@@ -178,11 +178,11 @@ ByVal gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ As String) As Boolean
                         SS = SS & ",J204403 = " & Val(JISYFDW2(20, cnt)) / 100000
                         SS = SS & ",J204503 = " & Val(JISYFDW2(21, cnt))
                         SS = SS & ",J200104 = '" & Replace(JISYFDW2(22, cnt), "'", "''") & "'"
-                        SS = SS & ",J200204 = '" & If(JIG_03.Trim() <> "", Replace(JIG_03.Substring(0, 2), "'", "''"), "") & "'"
-                        SS = SS & ",J200304 = '" & If(JIG_03.Trim() <> "", Replace(JIG_03.Substring(2, 2), "'", "''"), "") & "'"
-                        SS = SS & ",J200404 = '" & If(JIG_03.Trim() <> "", Replace(JIG_03.Substring(4, 2), "'", "''"), "") & "'"
+                        SS = SS & ",J200204 = '" & If(JIG_03.Trim() <> "", Replace(Mid(JIG_03, 1, 2), "'", "''"), "") & "'"
+                        SS = SS & ",J200304 = '" & If(JIG_03.Trim() <> "", Replace(Mid(JIG_03, 3, 2), "'", "''"), "") & "'"
+                        SS = SS & ",J200404 = '" & If(JIG_03.Trim() <> "", Replace(Mid(JIG_03, 5, 2), "'", "''"), "") & "'"
                         If nendoStr.Trim() <> "" And JIG_03.Trim() <> "" Then
-                            SS = SS & ",J204004 = '" & Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & Replace(JIG_03.Trim(), "'", "''") & "'") & "'"
+                            SS = SS & ",J204004 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & Replace(JIG_03.Trim(), "'", "''") & "'"), "'", "''") & "'"
                         Else
                             SS = SS & ",J204004 = ''"
                         End If
@@ -190,11 +190,11 @@ ByVal gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ As String) As Boolean
                         SS = SS & ",J204404 = " & Val(JISYFDW2(24, cnt)) / 100000
                         SS = SS & ",J204504 = " & Val(JISYFDW2(25, cnt))
                         SS = SS & ",J200105 = '" & Replace(JISYFDW2(26, cnt), "'", "''") & "'"
-                        SS = SS & ",J200205 = '" & If(JIG_04.Trim() <> "", Replace(JIG_04.Substring(0, 2), "'", "''"), "") & "'"
-                        SS = SS & ",J200305 = '" & If(JIG_04.Trim() <> "", Replace(JIG_04.Substring(2, 2), "'", "''"), "") & "'"
-                        SS = SS & ",J200405 = '" & If(JIG_04.Trim() <> "", Replace(JIG_04.Substring(4, 2), "'", "''"), "") & "'"
+                        SS = SS & ",J200205 = '" & If(JIG_04.Trim() <> "", Replace(Mid(JIG_04, 1, 2), "'", "''"), "") & "'"
+                        SS = SS & ",J200305 = '" & If(JIG_04.Trim() <> "", Replace(Mid(JIG_04, 3, 2), "'", "''"), "") & "'"
+                        SS = SS & ",J200405 = '" & If(JIG_04.Trim() <> "", Replace(Mid(JIG_04, 5, 2), "'", "''"), "") & "'"
                         If nendoStr.Trim() <> "" And JIG_04.Trim() <> "" Then
-                            SS = SS & ",J204005 = '" & Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & Replace(JIG_04.Trim(), "'", "''") & "'") & "'"
+                            SS = SS & ",J204005 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & Replace(JIG_04.Trim(), "'", "''") & "'"), "'", "''") & "'"
                         Else
                             SS = SS & ",J204005 = ''"
                         End If
@@ -202,11 +202,11 @@ ByVal gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ As String) As Boolean
                         SS = SS & ",J204405 = " & Val(JISYFDW2(28, cnt)) / 100000
                         SS = SS & ",J204505 = " & Val(JISYFDW2(29, cnt))
                         SS = SS & ",J200106 = '" & Replace(JISYFDW2(30, cnt), "'", "''") & "'"
-                        SS = SS & ",J200206 = '" & If(JIG_05.Trim() <> "", Replace(JIG_05.Substring(0, 2), "'", "''"), "") & "'"
-                        SS = SS & ",J200306 = '" & If(JIG_05.Trim() <> "", Replace(JIG_05.Substring(2, 2), "'", "''"), "") & "'"
-                        SS = SS & ",J200406 = '" & If(JIG_05.Trim() <> "", Replace(JIG_05.Substring(4, 2), "'", "''"), "") & "'"
+                        SS = SS & ",J200206 = '" & If(JIG_05.Trim() <> "", Replace(Mid(JIG_05, 1, 2), "'", "''"), "") & "'"
+                        SS = SS & ",J200306 = '" & If(JIG_05.Trim() <> "", Replace(Mid(JIG_05, 3, 2), "'", "''"), "") & "'"
+                        SS = SS & ",J200406 = '" & If(JIG_05.Trim() <> "", Replace(Mid(JIG_05, 5, 2), "'", "''"), "") & "'"
                         If nendoStr.Trim() <> "" And JIG_05.Trim() <> "" Then
-                            SS = SS & ",J204006 = '" & Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & Replace(JIG_05.Trim(), "'", "''") & "'") & "'"
+                            SS = SS & ",J204006 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & Replace(JIG_05.Trim(), "'", "''") & "'"), "'", "''") & "'"
                         Else
                             SS = SS & ",J204006 = ''"
                         End If
@@ -214,11 +214,11 @@ ByVal gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ As String) As Boolean
                         SS = SS & ",J204406 = " & Val(JISYFDW2(32, cnt)) / 100000
                         SS = SS & ",J204506 = " & Val(JISYFDW2(33, cnt))
                         SS = SS & ",J200107 = '" & Replace(JISYFDW2(34, cnt), "'", "''") & "'"
-                        SS = SS & ",J200207 = '" & If(JIG_06.Trim() <> "", Replace(JIG_06.Substring(0, 2), "'", "''"), "") & "'"
-                        SS = SS & ",J200307 = '" & If(JIG_06.Trim() <> "", Replace(JIG_06.Substring(2, 2), "'", "''"), "") & "'"
-                        SS = SS & ",J200407 = '" & If(JIG_06.Trim() <> "", Replace(JIG_06.Substring(4, 2), "'", "''"), "") & "'"
+                        SS = SS & ",J200207 = '" & If(JIG_06.Trim() <> "", Replace(Mid(JIG_06, 1, 2), "'", "''"), "") & "'"
+                        SS = SS & ",J200307 = '" & If(JIG_06.Trim() <> "", Replace(Mid(JIG_06, 3, 2), "'", "''"), "") & "'"
+                        SS = SS & ",J200407 = '" & If(JIG_06.Trim() <> "", Replace(Mid(JIG_06, 5, 2), "'", "''"), "") & "'"
                         If nendoStr.Trim() <> "" And JIG_06.Trim() <> "" Then
-                            SS = SS & ",J204007 = '" & Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & Replace(JIG_06.Trim(), "'", "''") & "'") & "'"
+                            SS = SS & ",J204007 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & Replace(JIG_06.Trim(), "'", "''") & "'"), "'", "''") & "'"
                         Else
                             SS = SS & ",J204007 = ''"
                         End If
@@ -327,11 +327,11 @@ ByVal gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ As String) As Boolean
                             SS = SS & "," & Val(JISYFDW2(8, cnt))
                             SS = SS & "," & Val(JISYFDW2(9, cnt))
                             SS = SS & ", '" & Replace(JISYFDW2(10, cnt), "'", "''") & "'" 'J200101
-                            SS = SS & ",'" & If(JIGNO.Trim() <> "", Replace(JIGNO.Substring(0, 2), "'", "''"), "") & "'"
-                            SS = SS & ",'" & If(JIGNO.Trim() <> "", Replace(JIGNO.Substring(2, 2), "'", "''"), "") & "'"
-                            SS = SS & ",'" & If(JIGNO.Trim() <> "", Replace(JIGNO.Substring(4, 2), "'", "''"), "") & "'"
+                            SS = SS & ",'" & If(JIGNO.Trim() <> "", Replace(Mid(JIGNO, 1, 2), "'", "''"), "") & "'"
+                            SS = SS & ",'" & If(JIGNO.Trim() <> "", Replace(Mid(JIGNO, 3, 2), "'", "''"), "") & "'"
+                            SS = SS & ",'" & If(JIGNO.Trim() <> "", Replace(Mid(JIGNO, 5, 2), "'", "''"), "") & "'"
                             If nendoStr.Trim() <> "" And JIGNO.Trim() <> "" Then
-                                SS = SS & ", '" & Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & Replace(JIGNO.Trim(), "'", "''") & "'") & "'"
+                                SS = SS & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & Replace(JIGNO.Trim(), "'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SS = SS & ",''"
                             End If
@@ -339,11 +339,11 @@ ByVal gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ As String) As Boolean
                             SS = SS & "," & Val(JISYFDW2(12, cnt)) / 100000
                             SS = SS & "," & Val(JISYFDW2(13, cnt))
                             SS = SS & ", '" & Replace(JISYFDW2(14, cnt), "'", "''") & "'"
-                            SS = SS & ",'" & If(JIG_01.Trim() <> "", Replace(JIG_01.Substring(0, 2), "'", "''"), "") & "'"
-                            SS = SS & ",'" & If(JIG_01.Trim() <> "", Replace(JIG_01.Substring(2, 2), "'", "''"), "") & "'"
-                            SS = SS & ",'" & If(JIG_01.Trim() <> "", Replace(JIG_01.Substring(4, 2), "'", "''"), "") & "'"
+                            SS = SS & ",'" & If(JIG_01.Trim() <> "", Replace(Mid(JIG_01, 1, 2), "'", "''"), "") & "'"
+                            SS = SS & ",'" & If(JIG_01.Trim() <> "", Replace(Mid(JIG_01, 3, 2), "'", "''"), "") & "'"
+                            SS = SS & ",'" & If(JIG_01.Trim() <> "", Replace(Mid(JIG_01, 5, 2), "'", "''"), "") & "'"
                             If nendoStr.Trim() <> "" And JIG_01.Trim() <> "" Then
-                                SS = SS & ", '" & Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & Replace(JIG_01.Trim(), "'", "''") & "'") & "'"
+                                SS = SS & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & Replace(JIG_01.Trim(), "'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SS = SS & ",''"
                             End If
@@ -351,11 +351,11 @@ ByVal gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ As String) As Boolean
                             SS = SS & "," & Val(JISYFDW2(16, cnt)) / 100000
                             SS = SS & "," & Val(JISYFDW2(17, cnt))
                             SS = SS & ", '" & Replace(JISYFDW2(18, cnt), "'", "''") & "'"
-                            SS = SS & ",'" & If(JIG_02.Trim() <> "", Replace(JIG_02.Substring(0, 2), "'", "''"), "") & "'"
-                            SS = SS & ",'" & If(JIG_02.Trim() <> "", Replace(JIG_02.Substring(2, 2), "'", "''"), "") & "'"
-                            SS = SS & ",'" & If(JIG_02.Trim() <> "", Replace(JIG_02.Substring(4, 2), "'", "''"), "") & "'"
+                            SS = SS & ",'" & If(JIG_02.Trim() <> "", Replace(Mid(JIG_02, 1, 2), "'", "''"), "") & "'"
+                            SS = SS & ",'" & If(JIG_02.Trim() <> "", Replace(Mid(JIG_02, 3, 2), "'", "''"), "") & "'"
+                            SS = SS & ",'" & If(JIG_02.Trim() <> "", Replace(Mid(JIG_02, 5, 2), "'", "''"), "") & "'"
                             If nendoStr.Trim() <> "" And JIG_02.Trim() <> "" Then
-                                SS = SS & ", '" & Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & Replace(JIG_02.Trim(), "'", "''") & "'") & "'"
+                                SS = SS & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & Replace(JIG_02.Trim(), "'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SS = SS & ",''"
                             End If
@@ -363,11 +363,11 @@ ByVal gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ As String) As Boolean
                             SS = SS & "," & Val(JISYFDW2(20, cnt)) / 100000
                             SS = SS & "," & Val(JISYFDW2(21, cnt))
                             SS = SS & ", '" & Replace(JISYFDW2(22, cnt), "'", "''") & "'"
-                            SS = SS & ",'" & If(JIG_03.Trim() <> "", Replace(JIG_03.Substring(0, 2), "'", "''"), "") & "'"
-                            SS = SS & ",'" & If(JIG_03.Trim() <> "", Replace(JIG_03.Substring(2, 2), "'", "''"), "") & "'"
-                            SS = SS & ",'" & If(JIG_03.Trim() <> "", Replace(JIG_03.Substring(4, 2), "'", "''"), "") & "'"
+                            SS = SS & ",'" & If(JIG_03.Trim() <> "", Replace(Mid(JIG_03, 1, 2), "'", "''"), "") & "'"
+                            SS = SS & ",'" & If(JIG_03.Trim() <> "", Replace(Mid(JIG_03, 3, 2), "'", "''"), "") & "'"
+                            SS = SS & ",'" & If(JIG_03.Trim() <> "", Replace(Mid(JIG_03, 5, 2), "'", "''"), "") & "'"
                             If nendoStr.Trim() <> "" And JIG_03.Trim() <> "" Then
-                                SS = SS & ", '" & Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & Replace(JIG_03.Trim(), "'", "''") & "'") & "'"
+                                SS = SS & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & Replace(JIG_03.Trim(), "'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SS = SS & ",''"
                             End If
@@ -375,11 +375,11 @@ ByVal gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ As String) As Boolean
                             SS = SS & "," & Val(JISYFDW2(24, cnt)) / 100000
                             SS = SS & "," & Val(JISYFDW2(25, cnt))
                             SS = SS & ", '" & Replace(JISYFDW2(26, cnt), "'", "''") & "'"
-                            SS = SS & ",'" & If(JIG_04.Trim() <> "", Replace(JIG_04.Substring(0, 2), "'", "''"), "") & "'"
-                            SS = SS & ",'" & If(JIG_04.Trim() <> "", Replace(JIG_04.Substring(2, 2), "'", "''"), "") & "'"
-                            SS = SS & ",'" & If(JIG_04.Trim() <> "", Replace(JIG_04.Substring(4, 2), "'", "''"), "") & "'"
+                            SS = SS & ",'" & If(JIG_04.Trim() <> "", Replace(Mid(JIG_04, 1, 2), "'", "''"), "") & "'"
+                            SS = SS & ",'" & If(JIG_04.Trim() <> "", Replace(Mid(JIG_04, 3, 2), "'", "''"), "") & "'"
+                            SS = SS & ",'" & If(JIG_04.Trim() <> "", Replace(Mid(JIG_04, 5, 2), "'", "''"), "") & "'"
                             If nendoStr.Trim() <> "" And JIG_04.Trim() <> "" Then
-                                SS = SS & ", '" & Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & Replace(JIG_04.Trim(), "'", "''") & "'") & "'"
+                                SS = SS & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & Replace(JIG_04.Trim(), "'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SS = SS & ",''"
                             End If
@@ -387,11 +387,11 @@ ByVal gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ As String) As Boolean
                             SS = SS & "," & Val(JISYFDW2(28, cnt)) / 100000
                             SS = SS & "," & Val(JISYFDW2(29, cnt))
                             SS = SS & ", '" & Replace(JISYFDW2(30, cnt), "'", "''") & "'"
-                            SS = SS & ",'" & If(JIG_05.Trim() <> "", Replace(JIG_05.Substring(0, 2), "'", "''"), "") & "'"
-                            SS = SS & ",'" & If(JIG_05.Trim() <> "", Replace(JIG_05.Substring(2, 2), "'", "''"), "") & "'"
-                            SS = SS & ",'" & If(JIG_05.Trim() <> "", Replace(JIG_05.Substring(4, 2), "'", "''"), "") & "'"
+                            SS = SS & ",'" & If(JIG_05.Trim() <> "", Replace(Mid(JIG_05, 1, 2), "'", "''"), "") & "'"
+                            SS = SS & ",'" & If(JIG_05.Trim() <> "", Replace(Mid(JIG_05, 3, 2), "'", "''"), "") & "'"
+                            SS = SS & ",'" & If(JIG_05.Trim() <> "", Replace(Mid(JIG_05, 5, 2), "'", "''"), "") & "'"
                             If nendoStr.Trim() <> "" And JIG_05.Trim() <> "" Then
-                                SS = SS & ", '" & Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & Replace(JIG_05.Trim(), "'", "''") & "'") & "'"
+                                SS = SS & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & Replace(JIG_05.Trim(), "'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SS = SS & ",''"
                             End If
@@ -399,11 +399,11 @@ ByVal gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ As String) As Boolean
                             SS = SS & "," & Val(JISYFDW2(32, cnt)) / 100000
                             SS = SS & "," & Val(JISYFDW2(33, cnt))
                             SS = SS & ", '" & Replace(JISYFDW2(34, cnt), "'", "''") & "'"
-                            SS = SS & ",'" & If(JIG_06.Trim() <> "", Replace(JIG_06.Substring(0, 2), "'", "''"), "") & "'"
-                            SS = SS & ",'" & If(JIG_06.Trim() <> "", Replace(JIG_06.Substring(2, 2), "'", "''"), "") & "'"
-                            SS = SS & ",'" & If(JIG_06.Trim() <> "", Replace(JIG_06.Substring(4, 2), "'", "''"), "") & "'"
+                            SS = SS & ",'" & If(JIG_06.Trim() <> "", Replace(Mid(JIG_06, 1, 2), "'", "''"), "") & "'"
+                            SS = SS & ",'" & If(JIG_06.Trim() <> "", Replace(Mid(JIG_06, 3, 2), "'", "''"), "") & "'"
+                            SS = SS & ",'" & If(JIG_06.Trim() <> "", Replace(Mid(JIG_06, 5, 2), "'", "''"), "") & "'"
                             If nendoStr.Trim() <> "" And JIG_06.Trim() <> "" Then
-                                SS = SS & ", '" & Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & Replace(JIG_06.Trim(), "'", "''") & "'") & "'"
+                                SS = SS & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & nendo & "' AND 区分=2 AND CD='" & Replace(JIG_06.Trim(), "'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SS = SS & ",''"
                             End If

@@ -67,9 +67,9 @@ Partial Public Class FPDCLASSjH30
                 wSQL = wSQL + ",J2021 = " & Val(JISYFDW2(8, i))
                 wSQL = wSQL + ",J2031 = " & Val(JISYFDW2(9, i))
                 wSQL = wSQL + ",J200101 = '" + ToSqlLiteralText(JISYFDW2(10, i)) + "'"
-                wSQL = wSQL + ",J200201 = '" + ToSqlLiteralText(If(w153.Trim <> "", w153.Substring(0, 2), "")) + "'"
-                wSQL = wSQL + ",J200301 = '" + ToSqlLiteralText(If(w153.Trim <> "", w153.Substring(2, 2), "")) + "'"
-                wSQL = wSQL + ",J200401 = '" + ToSqlLiteralText(If(w153.Trim <> "", w153.Substring(4, 2), "")) + "'"
+                wSQL = wSQL + ",J200201 = '" + ToSqlLiteralText(If(w153.Trim <> "", Mid(w153, 1, 2), "")) + "'"
+                wSQL = wSQL + ",J200301 = '" + ToSqlLiteralText(If(w153.Trim <> "", Mid(w153, 3, 2), "")) + "'"
+                wSQL = wSQL + ",J200401 = '" + ToSqlLiteralText(If(w153.Trim <> "", Mid(w153, 5, 2), "")) + "'"
                 If wNENDO20.Trim <> "" And w153.Trim <> "" Then
                     wSQL = wSQL + ",J204001 = '" + ToSqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" + wNENDO20 + "' AND 区分=2 AND CD='" + ToSqlLiteralText(w153.Trim) + "'")) + "'"
                 Else
@@ -79,9 +79,9 @@ Partial Public Class FPDCLASSjH30
                 wSQL = wSQL + ",J204401 = " & Val(JISYFDW2(12, i)) / 100000
                 wSQL = wSQL + ",J204501 = " & Val(JISYFDW2(13, i))
                 wSQL = wSQL + ",J200102 = '" + ToSqlLiteralText(JISYFDW2(14, i)) + "'"
-                wSQL = wSQL + ",J200202 = '" + ToSqlLiteralText(If(w154.Trim <> "", w154.Substring(0, 2), "")) + "'"
-                wSQL = wSQL + ",J200302 = '" + ToSqlLiteralText(If(w154.Trim <> "", w154.Substring(2, 2), "")) + "'"
-                wSQL = wSQL + ",J200402 = '" + ToSqlLiteralText(If(w154.Trim <> "", w154.Substring(4, 2), "")) + "'"
+                wSQL = wSQL + ",J200202 = '" + ToSqlLiteralText(If(w154.Trim <> "", Mid(w154, 1, 2), "")) + "'"
+                wSQL = wSQL + ",J200302 = '" + ToSqlLiteralText(If(w154.Trim <> "", Mid(w154, 3, 2), "")) + "'"
+                wSQL = wSQL + ",J200402 = '" + ToSqlLiteralText(If(w154.Trim <> "", Mid(w154, 5, 2), "")) + "'"
                 If wNENDO20.Trim <> "" And w154.Trim <> "" Then
                     wSQL = wSQL + ",J204002 = '" + ToSqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" + wNENDO20 + "' AND 区分=2 AND CD='" + ToSqlLiteralText(w154.Trim) + "'")) + "'"
                 Else
@@ -91,9 +91,9 @@ Partial Public Class FPDCLASSjH30
                 wSQL = wSQL + ",J204402 = " & Val(JISYFDW2(16, i)) / 100000
                 wSQL = wSQL + ",J204502 = " & Val(JISYFDW2(17, i))
                 wSQL = wSQL + ",J200103 = '" + ToSqlLiteralText(JISYFDW2(18, i)) + "'"
-                wSQL = wSQL + ",J200203 = '" + ToSqlLiteralText(If(w155.Trim <> "", w155.Substring(0, 2), "")) + "'"
-                wSQL = wSQL + ",J200303 = '" + ToSqlLiteralText(If(w155.Trim <> "", w155.Substring(2, 2), "")) + "'"
-                wSQL = wSQL + ",J200403 = '" + ToSqlLiteralText(If(w155.Trim <> "", w155.Substring(4, 2), "")) + "'"
+                wSQL = wSQL + ",J200203 = '" + ToSqlLiteralText(If(w155.Trim <> "", Mid(w155, 1, 2), "")) + "'"
+                wSQL = wSQL + ",J200303 = '" + ToSqlLiteralText(If(w155.Trim <> "", Mid(w155, 3, 2), "")) + "'"
+                wSQL = wSQL + ",J200403 = '" + ToSqlLiteralText(If(w155.Trim <> "", Mid(w155, 5, 2), "")) + "'"
                 If wNENDO20.Trim <> "" And w155.Trim <> "" Then
                     wSQL = wSQL + ",J204003 = '" + ToSqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" + wNENDO20 + "' AND 区分=2 AND CD='" + ToSqlLiteralText(w155.Trim) + "'")) + "'"
                 Else
@@ -103,9 +103,9 @@ Partial Public Class FPDCLASSjH30
                 wSQL = wSQL + ",J204403 = " & Val(JISYFDW2(20, i)) / 100000
                 wSQL = wSQL + ",J204503 = " & Val(JISYFDW2(21, i))
                 wSQL = wSQL + ",J200104 = '" + ToSqlLiteralText(JISYFDW2(22, i)) + "'"
-                wSQL = wSQL + ",J200204 = '" + ToSqlLiteralText(If(w156.Trim <> "", w156.Substring(0, 2), "")) + "'"
-                wSQL = wSQL + ",J200304 = '" + ToSqlLiteralText(If(w156.Trim <> "", w156.Substring(2, 2), "")) + "'"
-                wSQL = wSQL + ",J200404 = '" + ToSqlLiteralText(If(w156.Trim <> "", w156.Substring(4, 2), "")) + "'"
+                wSQL = wSQL + ",J200204 = '" + ToSqlLiteralText(If(w156.Trim <> "", Mid(w156, 1, 2), "")) + "'"
+                wSQL = wSQL + ",J200304 = '" + ToSqlLiteralText(If(w156.Trim <> "", Mid(w156, 3, 2), "")) + "'"
+                wSQL = wSQL + ",J200404 = '" + ToSqlLiteralText(If(w156.Trim <> "", Mid(w156, 5, 2), "")) + "'"
                 If wNENDO20.Trim <> "" And w156.Trim <> "" Then
                     wSQL = wSQL + ",J204004 = '" + ToSqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" + wNENDO20 + "' AND 区分=2 AND CD='" + ToSqlLiteralText(w156.Trim) + "'")) + "'"
                 Else
@@ -115,9 +115,9 @@ Partial Public Class FPDCLASSjH30
                 wSQL = wSQL + ",J204404 = " & Val(JISYFDW2(24, i)) / 100000
                 wSQL = wSQL + ",J204504 = " & Val(JISYFDW2(25, i))
                 wSQL = wSQL + ",J200105 = '" + ToSqlLiteralText(JISYFDW2(26, i)) + "'"
-                wSQL = wSQL + ",J200205 = '" + ToSqlLiteralText(If(w157.Trim <> "", w157.Substring(0, 2), "")) + "'"
-                wSQL = wSQL + ",J200305 = '" + ToSqlLiteralText(If(w157.Trim <> "", w157.Substring(2, 2), "")) + "'"
-                wSQL = wSQL + ",J200405 = '" + ToSqlLiteralText(If(w157.Trim <> "", w157.Substring(4, 2), "")) + "'"
+                wSQL = wSQL + ",J200205 = '" + ToSqlLiteralText(If(w157.Trim <> "", Mid(w157, 1, 2), "")) + "'"
+                wSQL = wSQL + ",J200305 = '" + ToSqlLiteralText(If(w157.Trim <> "", Mid(w157, 3, 2), "")) + "'"
+                wSQL = wSQL + ",J200405 = '" + ToSqlLiteralText(If(w157.Trim <> "", Mid(w157, 5, 2), "")) + "'"
                 If wNENDO20.Trim <> "" And w157.Trim <> "" Then
                     wSQL = wSQL + ",J204005 = '" + ToSqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" + wNENDO20 + "' AND 区分=2 AND CD='" + ToSqlLiteralText(w157.Trim) + "'")) + "'"
                 Else
@@ -127,9 +127,9 @@ Partial Public Class FPDCLASSjH30
                 wSQL = wSQL + ",J204405 = " & Val(JISYFDW2(28, i)) / 100000
                 wSQL = wSQL + ",J204505 = " & Val(JISYFDW2(29, i))
                 wSQL = wSQL + ",J200106 = '" + ToSqlLiteralText(JISYFDW2(30, i)) + "'"
-                wSQL = wSQL + ",J200206 = '" + ToSqlLiteralText(If(w158.Trim <> "", w158.Substring(0, 2), "")) + "'"
-                wSQL = wSQL + ",J200306 = '" + ToSqlLiteralText(If(w158.Trim <> "", w158.Substring(2, 2), "")) + "'"
-                wSQL = wSQL + ",J200406 = '" + ToSqlLiteralText(If(w158.Trim <> "", w158.Substring(4, 2), "")) + "'"
+                wSQL = wSQL + ",J200206 = '" + ToSqlLiteralText(If(w158.Trim <> "", Mid(w158, 1, 2), "")) + "'"
+                wSQL = wSQL + ",J200306 = '" + ToSqlLiteralText(If(w158.Trim <> "", Mid(w158, 3, 2), "")) + "'"
+                wSQL = wSQL + ",J200406 = '" + ToSqlLiteralText(If(w158.Trim <> "", Mid(w158, 5, 2), "")) + "'"
                 If wNENDO20.Trim <> "" And w158.Trim <> "" Then
                     wSQL = wSQL + ",J204006 = '" + ToSqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" + wNENDO20 + "' AND 区分=2 AND CD='" + ToSqlLiteralText(w158.Trim) + "'")) + "'"
                 Else
@@ -140,9 +140,9 @@ Partial Public Class FPDCLASSjH30
                 wSQL = wSQL + ",J204506 = " & Val(JISYFDW2(33, i))
 
                 wSQL = wSQL + ",J200107 = '" + ToSqlLiteralText(JISYFDW2(34, i)) + "'"
-                wSQL = wSQL + ",J200207 = '" + ToSqlLiteralText(If(w163.Trim <> "", w163.Substring(0, 2), "")) + "'"
-                wSQL = wSQL + ",J200307 = '" + ToSqlLiteralText(If(w163.Trim <> "", w163.Substring(2, 2), "")) + "'"
-                wSQL = wSQL + ",J200407 = '" + ToSqlLiteralText(If(w163.Trim <> "", w163.Substring(4, 2), "")) + "'"
+                wSQL = wSQL + ",J200207 = '" + ToSqlLiteralText(If(w163.Trim <> "", Mid(w163, 1, 2), "")) + "'"
+                wSQL = wSQL + ",J200307 = '" + ToSqlLiteralText(If(w163.Trim <> "", Mid(w163, 3, 2), "")) + "'"
+                wSQL = wSQL + ",J200407 = '" + ToSqlLiteralText(If(w163.Trim <> "", Mid(w163, 5, 2), "")) + "'"
                 If wNENDO20.Trim <> "" And w163.Trim <> "" Then
                     wSQL = wSQL + ",J204007 = '" + ToSqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" + wNENDO20 + "' AND 区分=2 AND CD='" + ToSqlLiteralText(w163.Trim) + "'")) + "'"
                 Else
@@ -335,9 +335,9 @@ Partial Public Class FPDCLASSjH30
                     wSQL = wSQL + "," & Val(JISYFDW2(9, i))
 
                     wSQL = wSQL + ", '" + ToSqlLiteralText(JISYFDW2(10, i)) + "'"
-                    wSQL = wSQL + ",'" + ToSqlLiteralText(If(w153.Trim <> "", w153.Substring(0, 2), "")) + "'"
-                    wSQL = wSQL + ",'" + ToSqlLiteralText(If(w153.Trim <> "", w153.Substring(2, 2), "")) + "'"
-                    wSQL = wSQL + ",'" + ToSqlLiteralText(If(w153.Trim <> "", w153.Substring(4, 2), "")) + "'"
+                    wSQL = wSQL + ",'" + ToSqlLiteralText(If(w153.Trim <> "", Mid(w153, 1, 2), "")) + "'"
+                    wSQL = wSQL + ",'" + ToSqlLiteralText(If(w153.Trim <> "", Mid(w153, 3, 2), "")) + "'"
+                    wSQL = wSQL + ",'" + ToSqlLiteralText(If(w153.Trim <> "", Mid(w153, 5, 2), "")) + "'"
                     If wNENDO20.Trim <> "" And w153.Trim <> "" Then
                         wSQL = wSQL + ", '" + ToSqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" + wNENDO20 + "' AND 区分=2 AND CD='" + ToSqlLiteralText(w153.Trim) + "'")) + "'"
                     Else
@@ -348,9 +348,9 @@ Partial Public Class FPDCLASSjH30
                     wSQL = wSQL + "," & Val(JISYFDW2(13, i))
 
                     wSQL = wSQL + ", '" + ToSqlLiteralText(JISYFDW2(14, i)) + "'"
-                    wSQL = wSQL + ",'" + ToSqlLiteralText(If(w154.Trim <> "", w154.Substring(0, 2), "")) + "'"
-                    wSQL = wSQL + ",'" + ToSqlLiteralText(If(w154.Trim <> "", w154.Substring(2, 2), "")) + "'"
-                    wSQL = wSQL + ",'" + ToSqlLiteralText(If(w154.Trim <> "", w154.Substring(4, 2), "")) + "'"
+                    wSQL = wSQL + ",'" + ToSqlLiteralText(If(w154.Trim <> "", Mid(w154, 1, 2), "")) + "'"
+                    wSQL = wSQL + ",'" + ToSqlLiteralText(If(w154.Trim <> "", Mid(w154, 3, 2), "")) + "'"
+                    wSQL = wSQL + ",'" + ToSqlLiteralText(If(w154.Trim <> "", Mid(w154, 5, 2), "")) + "'"
                     If wNENDO20.Trim <> "" And w154.Trim <> "" Then
                         wSQL = wSQL + ", '" + ToSqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" + wNENDO20 + "' AND 区分=2 AND CD='" + ToSqlLiteralText(w154.Trim) + "'")) + "'"
                     Else
@@ -362,9 +362,9 @@ Partial Public Class FPDCLASSjH30
 
 
                     wSQL = wSQL + ", '" + ToSqlLiteralText(JISYFDW2(18, i)) + "'"
-                    wSQL = wSQL + ",'" + ToSqlLiteralText(If(w155.Trim <> "", w155.Substring(0, 2), "")) + "'"
-                    wSQL = wSQL + ",'" + ToSqlLiteralText(If(w155.Trim <> "", w155.Substring(2, 2), "")) + "'"
-                    wSQL = wSQL + ",'" + ToSqlLiteralText(If(w155.Trim <> "", w155.Substring(4, 2), "")) + "'"
+                    wSQL = wSQL + ",'" + ToSqlLiteralText(If(w155.Trim <> "", Mid(w155, 1, 2), "")) + "'"
+                    wSQL = wSQL + ",'" + ToSqlLiteralText(If(w155.Trim <> "", Mid(w155, 3, 2), "")) + "'"
+                    wSQL = wSQL + ",'" + ToSqlLiteralText(If(w155.Trim <> "", Mid(w155, 5, 2), "")) + "'"
                     If wNENDO20.Trim <> "" And w155.Trim <> "" Then
                         wSQL = wSQL + ", '" + ToSqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" + wNENDO20 + "' AND 区分=2 AND CD='" + ToSqlLiteralText(w155.Trim) + "'")) + "'"
                     Else
@@ -376,9 +376,9 @@ Partial Public Class FPDCLASSjH30
 
 
                     wSQL = wSQL + ", '" + ToSqlLiteralText(JISYFDW2(22, i)) + "'"
-                    wSQL = wSQL + ",'" + ToSqlLiteralText(If(w156.Trim <> "", w156.Substring(0, 2), "")) + "'"
-                    wSQL = wSQL + ",'" + ToSqlLiteralText(If(w156.Trim <> "", w156.Substring(2, 2), "")) + "'"
-                    wSQL = wSQL + ",'" + ToSqlLiteralText(If(w156.Trim <> "", w156.Substring(4, 2), "")) + "'"
+                    wSQL = wSQL + ",'" + ToSqlLiteralText(If(w156.Trim <> "", Mid(w156, 1, 2), "")) + "'"
+                    wSQL = wSQL + ",'" + ToSqlLiteralText(If(w156.Trim <> "", Mid(w156, 3, 2), "")) + "'"
+                    wSQL = wSQL + ",'" + ToSqlLiteralText(If(w156.Trim <> "", Mid(w156, 5, 2), "")) + "'"
                     If wNENDO20.Trim <> "" And w156.Trim <> "" Then
                         wSQL = wSQL + ", '" + ToSqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" + wNENDO20 + "' AND 区分=2 AND CD='" + ToSqlLiteralText(w156.Trim) + "'")) + "'"
                     Else
@@ -389,9 +389,9 @@ Partial Public Class FPDCLASSjH30
                     wSQL = wSQL + "," & Val(JISYFDW2(25, i))
 
                     wSQL = wSQL + ", '" + ToSqlLiteralText(JISYFDW2(26, i)) + "'"
-                    wSQL = wSQL + ",'" + ToSqlLiteralText(If(w157.Trim <> "", w157.Substring(0, 2), "")) + "'"
-                    wSQL = wSQL + ",'" + ToSqlLiteralText(If(w157.Trim <> "", w157.Substring(2, 2), "")) + "'"
-                    wSQL = wSQL + ",'" + ToSqlLiteralText(If(w157.Trim <> "", w157.Substring(4, 2), "")) + "'"
+                    wSQL = wSQL + ",'" + ToSqlLiteralText(If(w157.Trim <> "", Mid(w157, 1, 2), "")) + "'"
+                    wSQL = wSQL + ",'" + ToSqlLiteralText(If(w157.Trim <> "", Mid(w157, 3, 2), "")) + "'"
+                    wSQL = wSQL + ",'" + ToSqlLiteralText(If(w157.Trim <> "", Mid(w157, 5, 2), "")) + "'"
                     If wNENDO20.Trim <> "" And w157.Trim <> "" Then
                         wSQL = wSQL + ", '" + ToSqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" + wNENDO20 + "' AND 区分=2 AND CD='" + ToSqlLiteralText(w157.Trim) + "'")) + "'"
                     Else
@@ -402,9 +402,9 @@ Partial Public Class FPDCLASSjH30
                     wSQL = wSQL + "," & Val(JISYFDW2(29, i))
 
                     wSQL = wSQL + ", '" + ToSqlLiteralText(JISYFDW2(30, i)) + "'"
-                    wSQL = wSQL + ",'" + ToSqlLiteralText(If(w158.Trim <> "", w158.Substring(0, 2), "")) + "'"
-                    wSQL = wSQL + ",'" + ToSqlLiteralText(If(w158.Trim <> "", w158.Substring(2, 2), "")) + "'"
-                    wSQL = wSQL + ",'" + ToSqlLiteralText(If(w158.Trim <> "", w158.Substring(4, 2), "")) + "'"
+                    wSQL = wSQL + ",'" + ToSqlLiteralText(If(w158.Trim <> "", Mid(w158, 1, 2), "")) + "'"
+                    wSQL = wSQL + ",'" + ToSqlLiteralText(If(w158.Trim <> "", Mid(w158, 3, 2), "")) + "'"
+                    wSQL = wSQL + ",'" + ToSqlLiteralText(If(w158.Trim <> "", Mid(w158, 5, 2), "")) + "'"
                     If wNENDO20.Trim <> "" And w158.Trim <> "" Then
                         wSQL = wSQL + ", '" + ToSqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" + wNENDO20 + "' AND 区分=2 AND CD='" + ToSqlLiteralText(w158.Trim) + "'")) + "'"
                     Else
@@ -415,9 +415,9 @@ Partial Public Class FPDCLASSjH30
                     wSQL = wSQL + "," & Val(JISYFDW2(33, i))
 
                     wSQL = wSQL + ", '" + ToSqlLiteralText(JISYFDW2(34, i)) + "'"
-                    wSQL = wSQL + ",'" + ToSqlLiteralText(If(w163.Trim <> "", w163.Substring(0, 2), "")) + "'"
-                    wSQL = wSQL + ",'" + ToSqlLiteralText(If(w163.Trim <> "", w163.Substring(2, 2), "")) + "'"
-                    wSQL = wSQL + ",'" + ToSqlLiteralText(If(w163.Trim <> "", w163.Substring(4, 2), "")) + "'"
+                    wSQL = wSQL + ",'" + ToSqlLiteralText(If(w163.Trim <> "", Mid(w163, 1, 2), "")) + "'"
+                    wSQL = wSQL + ",'" + ToSqlLiteralText(If(w163.Trim <> "", Mid(w163, 3, 2), "")) + "'"
+                    wSQL = wSQL + ",'" + ToSqlLiteralText(If(w163.Trim <> "", Mid(w163, 5, 2), "")) + "'"
                     If wNENDO20.Trim <> "" And w163.Trim <> "" Then
                         wSQL = wSQL + ", '" + ToSqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" + wNENDO20 + "' AND 区分=2 AND CD='" + ToSqlLiteralText(w163.Trim) + "'")) + "'"
                     Else

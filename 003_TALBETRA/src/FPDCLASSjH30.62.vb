@@ -77,9 +77,9 @@ Partial Public Class FPDCLASSjH30
                         s &= ",J3021 = " & Val(JISYFDW2(8, j))
                         s &= ",J3031 = " & Val(JISYFDW2(9, j))
                         s &= ",J300101 = '" & SqlText(JISYFDW2(10, j)) & "'"
-                        s &= ",J300201 = '" & SqlText(If(pJ3024.Trim() <> "", pJ3024.Substring(0, 2), "")) & "'"
-                        s &= ",J300301 = '" & SqlText(If(pJ3024.Trim() <> "", pJ3024.Substring(2, 2), "")) & "'"
-                        s &= ",J300401 = '" & SqlText(If(pJ3024.Trim() <> "", pJ3024.Substring(4, 2), "")) & "'"
+                        s &= ",J300201 = '" & SqlText(If(pJ3024.Trim() <> "", Mid(pJ3024, 1, 2), "")) & "'"
+                        s &= ",J300301 = '" & SqlText(If(pJ3024.Trim() <> "", Mid(pJ3024, 3, 2), "")) & "'"
+                        s &= ",J300401 = '" & SqlText(If(pJ3024.Trim() <> "", Mid(pJ3024, 5, 2), "")) & "'"
                         If y日付和暦.Trim() <> "" And pJ3024.Trim() <> "" Then
                             s &= ",J304001 = '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & y日付西暦 & "' AND 区分=2 AND CD='" & SqlText(pJ3024.Trim()) & "'")) & "'"
                         Else
@@ -90,9 +90,9 @@ Partial Public Class FPDCLASSjH30
                         s &= ",J304501 = " & Val(JISYFDW2(13, j))
 
                         s &= ",J300102 = '" & SqlText(JISYFDW2(14, j)) & "'"
-                        s &= ",J300202 = '" & SqlText(If(pJ3034.Trim() <> "", pJ3034.Substring(0, 2), "")) & "'"
-                        s &= ",J300302 = '" & SqlText(If(pJ3034.Trim() <> "", pJ3034.Substring(2, 2), "")) & "'"
-                        s &= ",J300402 = '" & SqlText(If(pJ3034.Trim() <> "", pJ3034.Substring(4, 2), "")) & "'"
+                        s &= ",J300202 = '" & SqlText(If(pJ3034.Trim() <> "", Mid(pJ3034, 1, 2), "")) & "'"
+                        s &= ",J300302 = '" & SqlText(If(pJ3034.Trim() <> "", Mid(pJ3034, 3, 2), "")) & "'"
+                        s &= ",J300402 = '" & SqlText(If(pJ3034.Trim() <> "", Mid(pJ3034, 5, 2), "")) & "'"
                         If y日付和暦.Trim() <> "" And pJ3034.Trim() <> "" Then
                             s &= ",J304002 = '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & y日付西暦 & "' AND 区分=2 AND CD='" & SqlText(pJ3034.Trim()) & "'")) & "'"
                         Else
@@ -103,9 +103,9 @@ Partial Public Class FPDCLASSjH30
                         s &= ",J304502 = " & Val(JISYFDW2(17, j))
 
                         s &= ",J300103 = '" & SqlText(JISYFDW2(18, j)) & "'"
-                        s &= ",J300203 = '" & SqlText(If(pK.Trim() <> "", pK.Substring(0, 2), "")) & "'"
-                        s &= ",J300303 = '" & SqlText(If(pK.Trim() <> "", pK.Substring(2, 2), "")) & "'"
-                        s &= ",J300403 = '" & SqlText(If(pK.Trim() <> "", pK.Substring(4, 2), "")) & "'"
+                        s &= ",J300203 = '" & SqlText(If(pK.Trim() <> "", Mid(pK, 1, 2), "")) & "'"
+                        s &= ",J300303 = '" & SqlText(If(pK.Trim() <> "", Mid(pK, 3, 2), "")) & "'"
+                        s &= ",J300403 = '" & SqlText(If(pK.Trim() <> "", Mid(pK, 5, 2), "")) & "'"
                         If y日付和暦.Trim() <> "" And pK.Trim() <> "" Then
                             s &= ",J304003 = '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & y日付西暦 & "' AND 区分=2 AND CD='" & SqlText(pK.Trim()) & "'")) & "'"
                         Else
@@ -116,9 +116,9 @@ Partial Public Class FPDCLASSjH30
                         s &= ",J304503 = " & Val(JISYFDW2(21, j))
 
                         s &= ",J300104 = '" & SqlText(JISYFDW2(22, j)) & "'"
-                        s &= ",J300204 = '" & SqlText(If(pJ300104.Trim() <> "", pJ300104.Substring(0, 2), "")) & "'"
-                        s &= ",J300304 = '" & SqlText(If(pJ300104.Trim() <> "", pJ300104.Substring(2, 2), "")) & "'"
-                        s &= ",J300404 = '" & SqlText(If(pJ300104.Trim() <> "", pJ300104.Substring(4, 2), "")) & "'"
+                        s &= ",J300204 = '" & SqlText(If(pJ300104.Trim() <> "", Mid(pJ300104, 1, 2), "")) & "'"
+                        s &= ",J300304 = '" & SqlText(If(pJ300104.Trim() <> "", Mid(pJ300104, 3, 2), "")) & "'"
+                        s &= ",J300404 = '" & SqlText(If(pJ300104.Trim() <> "", Mid(pJ300104, 5, 2), "")) & "'"
                         If y日付和暦.Trim() <> "" And pJ300104.Trim() <> "" Then
                             s &= ",J304004 = '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & y日付西暦 & "' AND 区分=2 AND CD='" & SqlText(pJ300104.Trim()) & "'")) & "'"
                         Else
@@ -129,9 +129,9 @@ Partial Public Class FPDCLASSjH30
                         s &= ",J304504 = " & Val(JISYFDW2(25, j))
 
                         s &= ",J300105 = '" & SqlText(JISYFDW2(26, j)) & "'"
-                        s &= ",J300205 = '" & SqlText(If(pJ300105.Trim() <> "", pJ300105.Substring(0, 2), "")) & "'"
-                        s &= ",J300305 = '" & SqlText(If(pJ300105.Trim() <> "", pJ300105.Substring(2, 2), "")) & "'"
-                        s &= ",J300405 = '" & SqlText(If(pJ300105.Trim() <> "", pJ300105.Substring(4, 2), "")) & "'"
+                        s &= ",J300205 = '" & SqlText(If(pJ300105.Trim() <> "", Mid(pJ300105, 1, 2), "")) & "'"
+                        s &= ",J300305 = '" & SqlText(If(pJ300105.Trim() <> "", Mid(pJ300105, 3, 2), "")) & "'"
+                        s &= ",J300405 = '" & SqlText(If(pJ300105.Trim() <> "", Mid(pJ300105, 5, 2), "")) & "'"
                         If y日付和暦.Trim() <> "" And pJ300105.Trim() <> "" Then
                             s &= ",J304005 = '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & y日付西暦 & "' AND 区分=2 AND CD='" & SqlText(pJ300105.Trim()) & "'")) & "'"
                         Else
@@ -142,9 +142,9 @@ Partial Public Class FPDCLASSjH30
                         s &= ",J304505 = " & Val(JISYFDW2(29, j))
 
                         s &= ",J300106 = '" & SqlText(JISYFDW2(30, j)) & "'"
-                        s &= ",J300206 = '" & SqlText(If(pJ300106.Trim() <> "", pJ300106.Substring(0, 2), "")) & "'"
-                        s &= ",J300306 = '" & SqlText(If(pJ300106.Trim() <> "", pJ300106.Substring(2, 2), "")) & "'"
-                        s &= ",J300406 = '" & SqlText(If(pJ300106.Trim() <> "", pJ300106.Substring(4, 2), "")) & "'"
+                        s &= ",J300206 = '" & SqlText(If(pJ300106.Trim() <> "", Mid(pJ300106, 1, 2), "")) & "'"
+                        s &= ",J300306 = '" & SqlText(If(pJ300106.Trim() <> "", Mid(pJ300106, 3, 2), "")) & "'"
+                        s &= ",J300406 = '" & SqlText(If(pJ300106.Trim() <> "", Mid(pJ300106, 5, 2), "")) & "'"
                         If y日付和暦.Trim() <> "" And pJ300106.Trim() <> "" Then
                             s &= ",J304006 = '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & y日付西暦 & "' AND 区分=2 AND CD='" & SqlText(pJ300106.Trim()) & "'")) & "'"
                         Else
@@ -155,9 +155,9 @@ Partial Public Class FPDCLASSjH30
                         s &= ",J304506 = " & Val(JISYFDW2(33, j))
 
                         s &= ",J300107 = '" & SqlText(JISYFDW2(34, j)) & "'"
-                        s &= ",J300207 = '" & SqlText(If(pJ300107.Trim() <> "", pJ300107.Substring(0, 2), "")) & "'"
-                        s &= ",J300307 = '" & SqlText(If(pJ300107.Trim() <> "", pJ300107.Substring(2, 2), "")) & "'"
-                        s &= ",J300407 = '" & SqlText(If(pJ300107.Trim() <> "", pJ300107.Substring(4, 2), "")) & "'"
+                        s &= ",J300207 = '" & SqlText(If(pJ300107.Trim() <> "", Mid(pJ300107, 1, 2), "")) & "'"
+                        s &= ",J300307 = '" & SqlText(If(pJ300107.Trim() <> "", Mid(pJ300107, 3, 2), "")) & "'"
+                        s &= ",J300407 = '" & SqlText(If(pJ300107.Trim() <> "", Mid(pJ300107, 5, 2), "")) & "'"
                         If y日付和暦.Trim() <> "" And pJ300107.Trim() <> "" Then
                             s &= ",J304007 = '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & y日付西暦 & "' AND 区分=2 AND CD='" & SqlText(pJ300107.Trim()) & "'")) & "'"
                         Else
@@ -397,9 +397,9 @@ Partial Public Class FPDCLASSjH30
                             s &= "," & Val(JISYFDW2(9, j))
 
                             s &= ", '" & SqlText(JISYFDW2(10, j)) & "'"
-                            s &= ",'" & SqlText(If(pJ3024.Trim() <> "", pJ3024.Substring(0, 2), "")) & "'"
-                            s &= ",'" & SqlText(If(pJ3024.Trim() <> "", pJ3024.Substring(2, 2), "")) & "'"
-                            s &= ",'" & SqlText(If(pJ3024.Trim() <> "", pJ3024.Substring(4, 2), "")) & "'"
+                            s &= ",'" & SqlText(If(pJ3024.Trim() <> "", Mid(pJ3024, 1, 2), "")) & "'"
+                            s &= ",'" & SqlText(If(pJ3024.Trim() <> "", Mid(pJ3024, 3, 2), "")) & "'"
+                            s &= ",'" & SqlText(If(pJ3024.Trim() <> "", Mid(pJ3024, 5, 2), "")) & "'"
                             If y日付和暦.Trim() <> "" And pJ3024.Trim() <> "" Then
                                 s &= ", '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & y日付西暦 & "' AND 区分=2 AND CD='" & SqlText(pJ3024.Trim()) & "'")) & "'"
                             Else
@@ -410,9 +410,9 @@ Partial Public Class FPDCLASSjH30
                             s &= "," & Val(JISYFDW2(13, j))
 
                             s &= ", '" & SqlText(JISYFDW2(14, j)) & "'"
-                            s &= ",'" & SqlText(If(pJ3034.Trim() <> "", pJ3034.Substring(0, 2), "")) & "'"
-                            s &= ",'" & SqlText(If(pJ3034.Trim() <> "", pJ3034.Substring(2, 2), "")) & "'"
-                            s &= ",'" & SqlText(If(pJ3034.Trim() <> "", pJ3034.Substring(4, 2), "")) & "'"
+                            s &= ",'" & SqlText(If(pJ3034.Trim() <> "", Mid(pJ3034, 1, 2), "")) & "'"
+                            s &= ",'" & SqlText(If(pJ3034.Trim() <> "", Mid(pJ3034, 3, 2), "")) & "'"
+                            s &= ",'" & SqlText(If(pJ3034.Trim() <> "", Mid(pJ3034, 5, 2), "")) & "'"
                             If y日付和暦.Trim() <> "" And pJ3034.Trim() <> "" Then
                                 s &= ", '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & y日付西暦 & "' AND 区分=2 AND CD='" & SqlText(pJ3034.Trim()) & "'")) & "'"
                             Else
@@ -423,9 +423,9 @@ Partial Public Class FPDCLASSjH30
                             s &= "," & Val(JISYFDW2(17, j))
 
                             s &= ", '" & SqlText(JISYFDW2(18, j)) & "'"
-                            s &= ",'" & SqlText(If(pK.Trim() <> "", pK.Substring(0, 2), "")) & "'"
-                            s &= ",'" & SqlText(If(pK.Trim() <> "", pK.Substring(2, 2), "")) & "'"
-                            s &= ",'" & SqlText(If(pK.Trim() <> "", pK.Substring(4, 2), "")) & "'"
+                            s &= ",'" & SqlText(If(pK.Trim() <> "", Mid(pK, 1, 2), "")) & "'"
+                            s &= ",'" & SqlText(If(pK.Trim() <> "", Mid(pK, 3, 2), "")) & "'"
+                            s &= ",'" & SqlText(If(pK.Trim() <> "", Mid(pK, 5, 2), "")) & "'"
                             If y日付和暦.Trim() <> "" And pK.Trim() <> "" Then
                                 s &= ", '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & y日付西暦 & "' AND 区分=2 AND CD='" & SqlText(pK.Trim()) & "'")) & "'"
                             Else
@@ -436,9 +436,9 @@ Partial Public Class FPDCLASSjH30
                             s &= "," & Val(JISYFDW2(21, j))
 
                             s &= ", '" & SqlText(JISYFDW2(22, j)) & "'"
-                            s &= ",'" & SqlText(If(pJ300104.Trim() <> "", pJ300104.Substring(0, 2), "")) & "'"
-                            s &= ",'" & SqlText(If(pJ300104.Trim() <> "", pJ300104.Substring(2, 2), "")) & "'"
-                            s &= ",'" & SqlText(If(pJ300104.Trim() <> "", pJ300104.Substring(4, 2), "")) & "'"
+                            s &= ",'" & SqlText(If(pJ300104.Trim() <> "", Mid(pJ300104, 1, 2), "")) & "'"
+                            s &= ",'" & SqlText(If(pJ300104.Trim() <> "", Mid(pJ300104, 3, 2), "")) & "'"
+                            s &= ",'" & SqlText(If(pJ300104.Trim() <> "", Mid(pJ300104, 5, 2), "")) & "'"
                             If y日付和暦.Trim() <> "" And pJ300104.Trim() <> "" Then
                                 s &= ", '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & y日付西暦 & "' AND 区分=2 AND CD='" & SqlText(pJ300104.Trim()) & "'")) & "'"
                             Else
@@ -449,9 +449,9 @@ Partial Public Class FPDCLASSjH30
                             s &= "," & Val(JISYFDW2(25, j))
 
                             s &= ", '" & SqlText(JISYFDW2(26, j)) & "'"
-                            s &= ",'" & SqlText(If(pJ300105.Trim() <> "", pJ300105.Substring(0, 2), "")) & "'"
-                            s &= ",'" & SqlText(If(pJ300105.Trim() <> "", pJ300105.Substring(2, 2), "")) & "'"
-                            s &= ",'" & SqlText(If(pJ300105.Trim() <> "", pJ300105.Substring(4, 2), "")) & "'"
+                            s &= ",'" & SqlText(If(pJ300105.Trim() <> "", Mid(pJ300105, 1, 2), "")) & "'"
+                            s &= ",'" & SqlText(If(pJ300105.Trim() <> "", Mid(pJ300105, 3, 2), "")) & "'"
+                            s &= ",'" & SqlText(If(pJ300105.Trim() <> "", Mid(pJ300105, 5, 2), "")) & "'"
                             If y日付和暦.Trim() <> "" And pJ300105.Trim() <> "" Then
                                 s &= ", '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & y日付西暦 & "' AND 区分=2 AND CD='" & SqlText(pJ300105.Trim()) & "'")) & "'"
                             Else
@@ -462,9 +462,9 @@ Partial Public Class FPDCLASSjH30
                             s &= "," & Val(JISYFDW2(29, j))
 
                             s &= ", '" & SqlText(JISYFDW2(30, j)) & "'"
-                            s &= ",'" & SqlText(If(pJ300106.Trim() <> "", pJ300106.Substring(0, 2), "")) & "'"
-                            s &= ",'" & SqlText(If(pJ300106.Trim() <> "", pJ300106.Substring(2, 2), "")) & "'"
-                            s &= ",'" & SqlText(If(pJ300106.Trim() <> "", pJ300106.Substring(4, 2), "")) & "'"
+                            s &= ",'" & SqlText(If(pJ300106.Trim() <> "", Mid(pJ300106, 1, 2), "")) & "'"
+                            s &= ",'" & SqlText(If(pJ300106.Trim() <> "", Mid(pJ300106, 3, 2), "")) & "'"
+                            s &= ",'" & SqlText(If(pJ300106.Trim() <> "", Mid(pJ300106, 5, 2), "")) & "'"
                             If y日付和暦.Trim() <> "" And pJ300106.Trim() <> "" Then
                                 s &= ", '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & y日付西暦 & "' AND 区分=2 AND CD='" & SqlText(pJ300106.Trim()) & "'")) & "'"
                             Else
@@ -475,9 +475,9 @@ Partial Public Class FPDCLASSjH30
                             s &= "," & Val(JISYFDW2(33, j))
 
                             s &= ", '" & SqlText(JISYFDW2(34, j)) & "'"
-                            s &= ",'" & SqlText(If(pJ300107.Trim() <> "", pJ300107.Substring(0, 2), "")) & "'"
-                            s &= ",'" & SqlText(If(pJ300107.Trim() <> "", pJ300107.Substring(2, 2), "")) & "'"
-                            s &= ",'" & SqlText(If(pJ300107.Trim() <> "", pJ300107.Substring(4, 2), "")) & "'"
+                            s &= ",'" & SqlText(If(pJ300107.Trim() <> "", Mid(pJ300107, 1, 2), "")) & "'"
+                            s &= ",'" & SqlText(If(pJ300107.Trim() <> "", Mid(pJ300107, 3, 2), "")) & "'"
+                            s &= ",'" & SqlText(If(pJ300107.Trim() <> "", Mid(pJ300107, 5, 2), "")) & "'"
                             If y日付和暦.Trim() <> "" And pJ300107.Trim() <> "" Then
                                 s &= ", '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & y日付西暦 & "' AND 区分=2 AND CD='" & SqlText(pJ300107.Trim()) & "'")) & "'"
                             Else

@@ -65,9 +65,9 @@ Partial Public Class FPDCLASSjH30
                         SQLSTR += ",J3021 = " & Val(JISYFDW2(8, I))
                         SQLSTR += ",J3031 = " & Val(JISYFDW2(9, I))
                         SQLSTR += ",J300101 = " & "'" & EscapeSqlText2(JISYFDW2(10, I)) & "'"
-                        SQLSTR += ",J300201 = " & "'" & EscapeSqlText2(If(wJ30021.Trim = "", "", wJ30021.Substring(0, 2))) & "'"
-                        SQLSTR += ",J300301 = " & "'" & EscapeSqlText2(If(wJ30021.Trim = "", "", wJ30021.Substring(2, 2))) & "'"
-                        SQLSTR += ",J300401 = " & "'" & EscapeSqlText2(If(wJ30021.Trim = "", "", wJ30021.Substring(4, 2))) & "'"
+                        SQLSTR += ",J300201 = " & "'" & EscapeSqlText2(If(wJ30021.Trim = "", "", Mid(wJ30021, 1, 2))) & "'"
+                        SQLSTR += ",J300301 = " & "'" & EscapeSqlText2(If(wJ30021.Trim = "", "", Mid(wJ30021, 3, 2))) & "'"
+                        SQLSTR += ",J300401 = " & "'" & EscapeSqlText2(If(wJ30021.Trim = "", "", Mid(wJ30021, 5, 2))) & "'"
                         If wymd.Trim <> "" And wJ30021.Trim <> "" Then
                             SQLSTR += ",J304001 = " & "'" & EscapeSqlText2(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText2(wJ30021.Trim) & "'")) & "'"
                         Else
@@ -77,9 +77,9 @@ Partial Public Class FPDCLASSjH30
                         SQLSTR += ",J304401 = " & Val(JISYFDW2(12, I)) / 100000
                         SQLSTR += ",J304501 = " & Val(JISYFDW2(13, I))
                         SQLSTR += ",J300102 = " & "'" & EscapeSqlText2(JISYFDW2(14, I)) & "'"
-                        SQLSTR += ",J300202 = " & "'" & EscapeSqlText2(If(wJ30022.Trim = "", "", wJ30022.Substring(0, 2))) & "'"
-                        SQLSTR += ",J300302 = " & "'" & EscapeSqlText2(If(wJ30022.Trim = "", "", wJ30022.Substring(2, 2))) & "'"
-                        SQLSTR += ",J300402 = " & "'" & EscapeSqlText2(If(wJ30022.Trim = "", "", wJ30022.Substring(4, 2))) & "'"
+                        SQLSTR += ",J300202 = " & "'" & EscapeSqlText2(If(wJ30022.Trim = "", "", Mid(wJ30022, 1, 2))) & "'"
+                        SQLSTR += ",J300302 = " & "'" & EscapeSqlText2(If(wJ30022.Trim = "", "", Mid(wJ30022, 3, 2))) & "'"
+                        SQLSTR += ",J300402 = " & "'" & EscapeSqlText2(If(wJ30022.Trim = "", "", Mid(wJ30022, 5, 2))) & "'"
                         If wymd.Trim <> "" And wJ30022.Trim <> "" Then
                             SQLSTR += ",J304002 = " & "'" & EscapeSqlText2(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText2(wJ30022.Trim) & "'")) & "'"
                         Else
@@ -89,9 +89,9 @@ Partial Public Class FPDCLASSjH30
                         SQLSTR += ",J304402 = " & Val(JISYFDW2(16, I)) / 100000
                         SQLSTR += ",J304502 = " & Val(JISYFDW2(17, I))
                         SQLSTR += ",J300103 = " & "'" & EscapeSqlText2(JISYFDW2(18, I)) & "'"
-                        SQLSTR += ",J300203 = " & "'" & EscapeSqlText2(If(wJ30023.Trim = "", "", wJ30023.Substring(0, 2))) & "'"
-                        SQLSTR += ",J300303 = " & "'" & EscapeSqlText2(If(wJ30023.Trim = "", "", wJ30023.Substring(2, 2))) & "'"
-                        SQLSTR += ",J300403 = " & "'" & EscapeSqlText2(If(wJ30023.Trim = "", "", wJ30023.Substring(4, 2))) & "'"
+                        SQLSTR += ",J300203 = " & "'" & EscapeSqlText2(If(wJ30023.Trim = "", "", Mid(wJ30023, 1, 2))) & "'"
+                        SQLSTR += ",J300303 = " & "'" & EscapeSqlText2(If(wJ30023.Trim = "", "", Mid(wJ30023, 3, 2))) & "'"
+                        SQLSTR += ",J300403 = " & "'" & EscapeSqlText2(If(wJ30023.Trim = "", "", Mid(wJ30023, 5, 2))) & "'"
                         If wymd.Trim <> "" And wJ30023.Trim <> "" Then
                             SQLSTR += ",J304003 = " & "'" & EscapeSqlText2(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText2(wJ30023.Trim) & "'")) & "'"
                         Else
@@ -101,9 +101,9 @@ Partial Public Class FPDCLASSjH30
                         SQLSTR += ",J304403 = " & Val(JISYFDW2(20, I)) / 100000
                         SQLSTR += ",J304503 = " & Val(JISYFDW2(21, I))
                         SQLSTR += ",J300104 = " & "'" & EscapeSqlText2(JISYFDW2(22, I)) & "'"
-                        SQLSTR += ",J300204 = " & "'" & EscapeSqlText2(If(wJ30024.Trim = "", "", wJ30024.Substring(0, 2))) & "'"
-                        SQLSTR += ",J300304 = " & "'" & EscapeSqlText2(If(wJ30024.Trim = "", "", wJ30024.Substring(2, 2))) & "'"
-                        SQLSTR += ",J300404 = " & "'" & EscapeSqlText2(If(wJ30024.Trim = "", "", wJ30024.Substring(4, 2))) & "'"
+                        SQLSTR += ",J300204 = " & "'" & EscapeSqlText2(If(wJ30024.Trim = "", "", Mid(wJ30024, 1, 2))) & "'"
+                        SQLSTR += ",J300304 = " & "'" & EscapeSqlText2(If(wJ30024.Trim = "", "", Mid(wJ30024, 3, 2))) & "'"
+                        SQLSTR += ",J300404 = " & "'" & EscapeSqlText2(If(wJ30024.Trim = "", "", Mid(wJ30024, 5, 2))) & "'"
                         If wymd.Trim <> "" And wJ30024.Trim <> "" Then
                             SQLSTR += ",J304004 = " & "'" & EscapeSqlText2(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText2(wJ30024.Trim) & "'")) & "'"
                         Else
@@ -113,9 +113,9 @@ Partial Public Class FPDCLASSjH30
                         SQLSTR += ",J304404 = " & Val(JISYFDW2(24, I)) / 100000
                         SQLSTR += ",J304504 = " & Val(JISYFDW2(25, I))
                         SQLSTR += ",J300105 = " & "'" & EscapeSqlText2(JISYFDW2(26, I)) & "'"
-                        SQLSTR += ",J300205 = " & "'" & EscapeSqlText2(If(wJ30025.Trim = "", "", wJ30025.Substring(0, 2))) & "'"
-                        SQLSTR += ",J300305 = " & "'" & EscapeSqlText2(If(wJ30025.Trim = "", "", wJ30025.Substring(2, 2))) & "'"
-                        SQLSTR += ",J300405 = " & "'" & EscapeSqlText2(If(wJ30025.Trim = "", "", wJ30025.Substring(4, 2))) & "'"
+                        SQLSTR += ",J300205 = " & "'" & EscapeSqlText2(If(wJ30025.Trim = "", "", Mid(wJ30025, 1, 2))) & "'"
+                        SQLSTR += ",J300305 = " & "'" & EscapeSqlText2(If(wJ30025.Trim = "", "", Mid(wJ30025, 3, 2))) & "'"
+                        SQLSTR += ",J300405 = " & "'" & EscapeSqlText2(If(wJ30025.Trim = "", "", Mid(wJ30025, 5, 2))) & "'"
                         If wymd.Trim <> "" And wJ30025.Trim <> "" Then
                             SQLSTR += ",J304005 = " & "'" & EscapeSqlText2(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText2(wJ30025.Trim) & "'")) & "'"
                         Else
@@ -125,9 +125,9 @@ Partial Public Class FPDCLASSjH30
                         SQLSTR += ",J304405 = " & Val(JISYFDW2(28, I)) / 100000
                         SQLSTR += ",J304505 = " & Val(JISYFDW2(29, I))
                         SQLSTR += ",J300106 = " & "'" & EscapeSqlText2(JISYFDW2(30, I)) & "'"
-                        SQLSTR += ",J300206 = " & "'" & EscapeSqlText2(If(wJ30026.Trim = "", "", wJ30026.Substring(0, 2))) & "'"
-                        SQLSTR += ",J300306 = " & "'" & EscapeSqlText2(If(wJ30026.Trim = "", "", wJ30026.Substring(2, 2))) & "'"
-                        SQLSTR += ",J300406 = " & "'" & EscapeSqlText2(If(wJ30026.Trim = "", "", wJ30026.Substring(4, 2))) & "'"
+                        SQLSTR += ",J300206 = " & "'" & EscapeSqlText2(If(wJ30026.Trim = "", "", Mid(wJ30026, 1, 2))) & "'"
+                        SQLSTR += ",J300306 = " & "'" & EscapeSqlText2(If(wJ30026.Trim = "", "", Mid(wJ30026, 3, 2))) & "'"
+                        SQLSTR += ",J300406 = " & "'" & EscapeSqlText2(If(wJ30026.Trim = "", "", Mid(wJ30026, 5, 2))) & "'"
                         If wymd.Trim <> "" And wJ30026.Trim <> "" Then
                             SQLSTR += ",J304006 = " & "'" & EscapeSqlText2(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText2(wJ30026.Trim) & "'")) & "'"
                         Else
@@ -137,9 +137,9 @@ Partial Public Class FPDCLASSjH30
                         SQLSTR += ",J304406 = " & Val(JISYFDW2(32, I)) / 100000
                         SQLSTR += ",J304506 = " & Val(JISYFDW2(33, I))
                         SQLSTR += ",J300107 = " & "'" & EscapeSqlText2(JISYFDW2(34, I)) & "'"
-                        SQLSTR += ",J300207 = " & "'" & EscapeSqlText2(If(wJ30027.Trim = "", "", wJ30027.Substring(0, 2))) & "'"
-                        SQLSTR += ",J300307 = " & "'" & EscapeSqlText2(If(wJ30027.Trim = "", "", wJ30027.Substring(2, 2))) & "'"
-                        SQLSTR += ",J300407 = " & "'" & EscapeSqlText2(If(wJ30027.Trim = "", "", wJ30027.Substring(4, 2))) & "'"
+                        SQLSTR += ",J300207 = " & "'" & EscapeSqlText2(If(wJ30027.Trim = "", "", Mid(wJ30027, 1, 2))) & "'"
+                        SQLSTR += ",J300307 = " & "'" & EscapeSqlText2(If(wJ30027.Trim = "", "", Mid(wJ30027, 3, 2))) & "'"
+                        SQLSTR += ",J300407 = " & "'" & EscapeSqlText2(If(wJ30027.Trim = "", "", Mid(wJ30027, 5, 2))) & "'"
                         If wymd.Trim <> "" And wJ30027.Trim <> "" Then
                             SQLSTR += ",J304007 = " & "'" & EscapeSqlText2(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText2(wJ30027.Trim) & "'")) & "'"
                         Else
@@ -250,9 +250,9 @@ Partial Public Class FPDCLASSjH30
                             SQLSTR += "," & Val(JISYFDW2(8, I))
                             SQLSTR += "," & Val(JISYFDW2(9, I))
                             SQLSTR += ", '" & EscapeSqlText2(JISYFDW2(10, I)) & "'"
-                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30021.Trim = "", "", wJ30021.Substring(0, 2))) & "'"
-                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30021.Trim = "", "", wJ30021.Substring(2, 2))) & "'"
-                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30021.Trim = "", "", wJ30021.Substring(4, 2))) & "'"
+                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30021.Trim = "", "", Mid(wJ30021, 1, 2))) & "'"
+                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30021.Trim = "", "", Mid(wJ30021, 3, 2))) & "'"
+                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30021.Trim = "", "", Mid(wJ30021, 5, 2))) & "'"
                             If wymd.Trim <> "" And wJ30021.Trim <> "" Then
                                 SQLSTR += ", '" & EscapeSqlText2(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText2(wJ30021.Trim) & "'")) & "'"
                             Else
@@ -262,9 +262,9 @@ Partial Public Class FPDCLASSjH30
                             SQLSTR += "," & Val(JISYFDW2(12, I)) / 100000
                             SQLSTR += "," & Val(JISYFDW2(13, I))
                             SQLSTR += ", '" & EscapeSqlText2(JISYFDW2(14, I)) & "'"
-                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30022.Trim = "", "", wJ30022.Substring(0, 2))) & "'"
-                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30022.Trim = "", "", wJ30022.Substring(2, 2))) & "'"
-                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30022.Trim = "", "", wJ30022.Substring(4, 2))) & "'"
+                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30022.Trim = "", "", Mid(wJ30022, 1, 2))) & "'"
+                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30022.Trim = "", "", Mid(wJ30022, 3, 2))) & "'"
+                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30022.Trim = "", "", Mid(wJ30022, 5, 2))) & "'"
                             If wymd.Trim <> "" And wJ30022.Trim <> "" Then
                                 SQLSTR += ", '" & EscapeSqlText2(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText2(wJ30022.Trim) & "'")) & "'"
                             Else
@@ -274,9 +274,9 @@ Partial Public Class FPDCLASSjH30
                             SQLSTR += "," & Val(JISYFDW2(16, I)) / 100000
                             SQLSTR += "," & Val(JISYFDW2(17, I))
                             SQLSTR += ", '" & EscapeSqlText2(JISYFDW2(18, I)) & "'"
-                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30023.Trim = "", "", wJ30023.Substring(0, 2))) & "'"
-                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30023.Trim = "", "", wJ30023.Substring(2, 2))) & "'"
-                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30023.Trim = "", "", wJ30023.Substring(4, 2))) & "'"
+                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30023.Trim = "", "", Mid(wJ30023, 1, 2))) & "'"
+                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30023.Trim = "", "", Mid(wJ30023, 3, 2))) & "'"
+                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30023.Trim = "", "", Mid(wJ30023, 5, 2))) & "'"
                             If wymd.Trim <> "" And wJ30023.Trim <> "" Then
                                 SQLSTR += ", '" & EscapeSqlText2(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText2(wJ30023.Trim) & "'")) & "'"
                             Else
@@ -286,9 +286,9 @@ Partial Public Class FPDCLASSjH30
                             SQLSTR += "," & Val(JISYFDW2(20, I)) / 100000
                             SQLSTR += "," & Val(JISYFDW2(21, I))
                             SQLSTR += ", '" & EscapeSqlText2(JISYFDW2(22, I)) & "'"
-                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30024.Trim = "", "", wJ30024.Substring(0, 2))) & "'"
-                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30024.Trim = "", "", wJ30024.Substring(2, 2))) & "'"
-                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30024.Trim = "", "", wJ30024.Substring(4, 2))) & "'"
+                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30024.Trim = "", "", Mid(wJ30024, 1, 2))) & "'"
+                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30024.Trim = "", "", Mid(wJ30024, 3, 2))) & "'"
+                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30024.Trim = "", "", Mid(wJ30024, 5, 2))) & "'"
                             If wymd.Trim <> "" And wJ30024.Trim <> "" Then
                                 SQLSTR += ", '" & EscapeSqlText2(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText2(wJ30024.Trim) & "'")) & "'"
                             Else
@@ -298,9 +298,9 @@ Partial Public Class FPDCLASSjH30
                             SQLSTR += "," & Val(JISYFDW2(24, I)) / 100000
                             SQLSTR += "," & Val(JISYFDW2(25, I))
                             SQLSTR += ", '" & EscapeSqlText2(JISYFDW2(26, I)) & "'"
-                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30025.Trim = "", "", wJ30025.Substring(0, 2))) & "'"
-                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30025.Trim = "", "", wJ30025.Substring(2, 2))) & "'"
-                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30025.Trim = "", "", wJ30025.Substring(4, 2))) & "'"
+                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30025.Trim = "", "", Mid(wJ30025, 1, 2))) & "'"
+                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30025.Trim = "", "", Mid(wJ30025, 3, 2))) & "'"
+                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30025.Trim = "", "", Mid(wJ30025, 5, 2))) & "'"
                             If wymd.Trim <> "" And wJ30025.Trim <> "" Then
                                 SQLSTR += ", '" & EscapeSqlText2(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText2(wJ30025.Trim) & "'")) & "'"
                             Else
@@ -310,9 +310,9 @@ Partial Public Class FPDCLASSjH30
                             SQLSTR += "," & Val(JISYFDW2(28, I)) / 100000
                             SQLSTR += "," & Val(JISYFDW2(29, I))
                             SQLSTR += ", '" & EscapeSqlText2(JISYFDW2(30, I)) & "'"
-                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30026.Trim = "", "", wJ30026.Substring(0, 2))) & "'"
-                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30026.Trim = "", "", wJ30026.Substring(2, 2))) & "'"
-                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30026.Trim = "", "", wJ30026.Substring(4, 2))) & "'"
+                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30026.Trim = "", "", Mid(wJ30026, 1, 2))) & "'"
+                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30026.Trim = "", "", Mid(wJ30026, 3, 2))) & "'"
+                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30026.Trim = "", "", Mid(wJ30026, 5, 2))) & "'"
                             If wymd.Trim <> "" And wJ30026.Trim <> "" Then
                                 SQLSTR += ", '" & EscapeSqlText2(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText2(wJ30026.Trim) & "'")) & "'"
                             Else
@@ -322,9 +322,9 @@ Partial Public Class FPDCLASSjH30
                             SQLSTR += "," & Val(JISYFDW2(32, I)) / 100000
                             SQLSTR += "," & Val(JISYFDW2(33, I))
                             SQLSTR += ", '" & EscapeSqlText2(JISYFDW2(34, I)) & "'"
-                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30027.Trim = "", "", wJ30027.Substring(0, 2))) & "'"
-                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30027.Trim = "", "", wJ30027.Substring(2, 2))) & "'"
-                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30027.Trim = "", "", wJ30027.Substring(4, 2))) & "'"
+                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30027.Trim = "", "", Mid(wJ30027, 1, 2))) & "'"
+                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30027.Trim = "", "", Mid(wJ30027, 3, 2))) & "'"
+                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30027.Trim = "", "", Mid(wJ30027, 5, 2))) & "'"
                             If wymd.Trim <> "" And wJ30027.Trim <> "" Then
                                 SQLSTR += ", '" & EscapeSqlText2(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText2(wJ30027.Trim) & "'")) & "'"
                             Else

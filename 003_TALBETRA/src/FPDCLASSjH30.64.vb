@@ -58,108 +58,108 @@ Partial Public Class FPDCLASSjH30
                         SQL &= ",CHKKEY = '" & TTT_CHKKEY & "'"
                         SQL &= ",J1021 = " & Val(JISYFDW2(8, i))
                         SQL &= ",J1031 = " & Val(JISYFDW2(9, i))
-                        SQL &= ",J100101 = '" & JISYFDW2(10, i) & "'"
-                        SQL &= ",J100201 = '" & If(NNN_J100101.Trim <> "", NNN_J100101.Substring(0, 2), "") & "'"
-                        SQL &= ",J100301 = '" & If(NNN_J100101.Trim <> "", NNN_J100101.Substring(2, 2), "") & "'"
-                        SQL &= ",J100401 = '" & If(NNN_J100101.Trim <> "", NNN_J100101.Substring(4, 2), "") & "'"
+                        SQL &= ",J100101 = '" & Replace(JISYFDW2(10, i), "'", "''") & "'"
+                        SQL &= ",J100201 = '" & If(NNN_J100101.Trim <> "", Mid(NNN_J100101, 1, 2).Replace("'", "''"), "") & "'"
+                        SQL &= ",J100301 = '" & If(NNN_J100101.Trim <> "", Mid(NNN_J100101, 3, 2).Replace("'", "''"), "") & "'"
+                        SQL &= ",J100401 = '" & If(NNN_J100101.Trim <> "", Mid(NNN_J100101, 5, 2).Replace("'", "''"), "") & "'"
                         If 年月日.Trim <> "" And NNN_J100101.Trim <> "" Then
-                            SQL &= ",J104001 = '" & Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J100101.Trim & "'") & "'"
+                            SQL &= ",J104001 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J100101.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             SQL &= ",J104001 = ''"
                         End If
                         SQL &= ",J104101 = " & Val(JISYFDW2(11, i))
                         SQL &= ",J104401 = " & Val(JISYFDW2(12, i)) / 100000
                         SQL &= ",J104501 = " & Val(JISYFDW2(13, i))
-                        SQL &= ",J100102 = '" & JISYFDW2(14, i) & "'"
-                        SQL &= ",J100202 = '" & If(NNN_J100102.Trim <> "", NNN_J100102.Substring(0, 2), "") & "'"
-                        SQL &= ",J100302 = '" & If(NNN_J100102.Trim <> "", NNN_J100102.Substring(2, 2), "") & "'"
-                        SQL &= ",J100402 = '" & If(NNN_J100102.Trim <> "", NNN_J100102.Substring(4, 2), "") & "'"
+                        SQL &= ",J100102 = '" & Replace(JISYFDW2(14, i), "'", "''") & "'"
+                        SQL &= ",J100202 = '" & If(NNN_J100102.Trim <> "", Mid(NNN_J100102, 1, 2).Replace("'", "''"), "") & "'"
+                        SQL &= ",J100302 = '" & If(NNN_J100102.Trim <> "", Mid(NNN_J100102, 3, 2).Replace("'", "''"), "") & "'"
+                        SQL &= ",J100402 = '" & If(NNN_J100102.Trim <> "", Mid(NNN_J100102, 5, 2).Replace("'", "''"), "") & "'"
                         If 年月日.Trim <> "" And NNN_J100102.Trim <> "" Then
-                            SQL &= ",J104002 = '" & Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J100102.Trim & "'") & "'"
+                            SQL &= ",J104002 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J100102.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             SQL &= ",J104002 = ''"
                         End If
                         SQL &= ",J104102 = " & Val(JISYFDW2(15, i))
                         SQL &= ",J104402 = " & Val(JISYFDW2(16, i)) / 100000
                         SQL &= ",J104502 = " & Val(JISYFDW2(17, i))
-                        SQL &= ",J100103 = '" & JISYFDW2(18, i) & "'"
-                        SQL &= ",J100203 = '" & If(NNN_J100103.Trim <> "", NNN_J100103.Substring(0, 2), "") & "'"
-                        SQL &= ",J100303 = '" & If(NNN_J100103.Trim <> "", NNN_J100103.Substring(2, 2), "") & "'"
-                        SQL &= ",J100403 = '" & If(NNN_J100103.Trim <> "", NNN_J100103.Substring(4, 2), "") & "'"
+                        SQL &= ",J100103 = '" & Replace(JISYFDW2(18, i), "'", "''") & "'"
+                        SQL &= ",J100203 = '" & If(NNN_J100103.Trim <> "", Mid(NNN_J100103, 1, 2).Replace("'", "''"), "") & "'"
+                        SQL &= ",J100303 = '" & If(NNN_J100103.Trim <> "", Mid(NNN_J100103, 3, 2).Replace("'", "''"), "") & "'"
+                        SQL &= ",J100403 = '" & If(NNN_J100103.Trim <> "", Mid(NNN_J100103, 5, 2).Replace("'", "''"), "") & "'"
                         If 年月日.Trim <> "" And NNN_J100103.Trim <> "" Then
-                            SQL &= ",J104003 = '" & Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J100103.Trim & "'") & "'"
+                            SQL &= ",J104003 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J100103.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             SQL &= ",J104003 = ''"
                         End If
                         SQL &= ",J104103 = " & Val(JISYFDW2(19, i))
                         SQL &= ",J104403 = " & Val(JISYFDW2(20, i)) / 100000
                         SQL &= ",J104503 = " & Val(JISYFDW2(21, i))
-                        SQL &= ",J100104 = '" & JISYFDW2(22, i) & "'"
-                        SQL &= ",J100204 = '" & If(NNN_J100104.Trim <> "", NNN_J100104.Substring(0, 2), "") & "'"
-                        SQL &= ",J100304 = '" & If(NNN_J100104.Trim <> "", NNN_J100104.Substring(2, 2), "") & "'"
-                        SQL &= ",J100404 = '" & If(NNN_J100104.Trim <> "", NNN_J100104.Substring(4, 2), "") & "'"
+                        SQL &= ",J100104 = '" & Replace(JISYFDW2(22, i), "'", "''") & "'"
+                        SQL &= ",J100204 = '" & If(NNN_J100104.Trim <> "", Mid(NNN_J100104, 1, 2).Replace("'", "''"), "") & "'"
+                        SQL &= ",J100304 = '" & If(NNN_J100104.Trim <> "", Mid(NNN_J100104, 3, 2).Replace("'", "''"), "") & "'"
+                        SQL &= ",J100404 = '" & If(NNN_J100104.Trim <> "", Mid(NNN_J100104, 5, 2).Replace("'", "''"), "") & "'"
                         If 年月日.Trim <> "" And NNN_J100104.Trim <> "" Then
-                            SQL &= ",J104004 = '" & Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J100104.Trim & "'") & "'"
+                            SQL &= ",J104004 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J100104.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             SQL &= ",J104004 = ''"
                         End If
                         SQL &= ",J104104 = " & Val(JISYFDW2(23, i))
                         SQL &= ",J104404 = " & Val(JISYFDW2(24, i)) / 100000
                         SQL &= ",J104504 = " & Val(JISYFDW2(25, i))
-                        SQL &= ",J100105 = '" & JISYFDW2(26, i) & "'"
-                        SQL &= ",J100205 = '" & If(NNN_J100105.Trim <> "", NNN_J100105.Substring(0, 2), "") & "'"
-                        SQL &= ",J100305 = '" & If(NNN_J100105.Trim <> "", NNN_J100105.Substring(2, 2), "") & "'"
-                        SQL &= ",J100405 = '" & If(NNN_J100105.Trim <> "", NNN_J100105.Substring(4, 2), "") & "'"
+                        SQL &= ",J100105 = '" & Replace(JISYFDW2(26, i), "'", "''") & "'"
+                        SQL &= ",J100205 = '" & If(NNN_J100105.Trim <> "", Mid(NNN_J100105, 1, 2).Replace("'", "''"), "") & "'"
+                        SQL &= ",J100305 = '" & If(NNN_J100105.Trim <> "", Mid(NNN_J100105, 3, 2).Replace("'", "''"), "") & "'"
+                        SQL &= ",J100405 = '" & If(NNN_J100105.Trim <> "", Mid(NNN_J100105, 5, 2).Replace("'", "''"), "") & "'"
                         If 年月日.Trim <> "" And NNN_J100105.Trim <> "" Then
-                            SQL &= ",J104005 = '" & Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J100105.Trim & "'") & "'"
+                            SQL &= ",J104005 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J100105.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             SQL &= ",J104005 = ''"
                         End If
                         SQL &= ",J104105 = " & Val(JISYFDW2(27, i))
                         SQL &= ",J104405 = " & Val(JISYFDW2(28, i)) / 100000
                         SQL &= ",J104505 = " & Val(JISYFDW2(29, i))
-                        SQL &= ",J100106 = '" & JISYFDW2(30, i) & "'"
-                        SQL &= ",J100206 = '" & If(NNN_J100106.Trim <> "", NNN_J100106.Substring(0, 2), "") & "'"
-                        SQL &= ",J100306 = '" & If(NNN_J100106.Trim <> "", NNN_J100106.Substring(2, 2), "") & "'"
-                        SQL &= ",J100406 = '" & If(NNN_J100106.Trim <> "", NNN_J100106.Substring(4, 2), "") & "'"
+                        SQL &= ",J100106 = '" & Replace(JISYFDW2(30, i), "'", "''") & "'"
+                        SQL &= ",J100206 = '" & If(NNN_J100106.Trim <> "", Mid(NNN_J100106, 1, 2).Replace("'", "''"), "") & "'"
+                        SQL &= ",J100306 = '" & If(NNN_J100106.Trim <> "", Mid(NNN_J100106, 3, 2).Replace("'", "''"), "") & "'"
+                        SQL &= ",J100406 = '" & If(NNN_J100106.Trim <> "", Mid(NNN_J100106, 5, 2).Replace("'", "''"), "") & "'"
                         If 年月日.Trim <> "" And NNN_J100106.Trim <> "" Then
-                            SQL &= ",J104006 = '" & Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J100106.Trim & "'") & "'"
+                            SQL &= ",J104006 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J100106.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             SQL &= ",J104006 = ''"
                         End If
                         SQL &= ",J104106 = " & Val(JISYFDW2(31, i))
                         SQL &= ",J104406 = " & Val(JISYFDW2(32, i)) / 100000
                         SQL &= ",J104506 = " & Val(JISYFDW2(33, i))
-                        SQL &= ",J100107 = '" & JISYFDW2(34, i) & "'"
-                        SQL &= ",J100207 = '" & If(NNN_J100107.Trim <> "", NNN_J100107.Substring(0, 2), "") & "'"
-                        SQL &= ",J100307 = '" & If(NNN_J100107.Trim <> "", NNN_J100107.Substring(2, 2), "") & "'"
-                        SQL &= ",J100407 = '" & If(NNN_J100107.Trim <> "", NNN_J100107.Substring(4, 2), "") & "'"
+                        SQL &= ",J100107 = '" & Replace(JISYFDW2(34, i), "'", "''") & "'"
+                        SQL &= ",J100207 = '" & If(NNN_J100107.Trim <> "", Mid(NNN_J100107, 1, 2).Replace("'", "''"), "") & "'"
+                        SQL &= ",J100307 = '" & If(NNN_J100107.Trim <> "", Mid(NNN_J100107, 3, 2).Replace("'", "''"), "") & "'"
+                        SQL &= ",J100407 = '" & If(NNN_J100107.Trim <> "", Mid(NNN_J100107, 5, 2).Replace("'", "''"), "") & "'"
                         If 年月日.Trim <> "" And NNN_J100107.Trim <> "" Then
-                            SQL &= ",J104007 = '" & Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J100107.Trim & "'") & "'"
+                            SQL &= ",J104007 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J100107.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             SQL &= ",J104007 = ''"
                         End If
                         SQL &= ",J104107 = " & Val(JISYFDW2(35, i))
                         SQL &= ",J104407 = " & Val(JISYFDW2(36, i)) / 100000
                         SQL &= ",J104507 = " & Val(JISYFDW2(37, i))
-                        SQL &= ",J100108 = '" & JISYFDW2(38, i) & "'"
-                        SQL &= ",J100208 = '" & If(NNN_J100108.Trim <> "", NNN_J100108.Substring(0, 2), "") & "'"
-                        SQL &= ",J100308 = '" & If(NNN_J100108.Trim <> "", NNN_J100108.Substring(2, 2), "") & "'"
-                        SQL &= ",J100408 = '" & If(NNN_J100108.Trim <> "", NNN_J100108.Substring(4, 2), "") & "'"
+                        SQL &= ",J100108 = '" & Replace(JISYFDW2(38, i), "'", "''") & "'"
+                        SQL &= ",J100208 = '" & If(NNN_J100108.Trim <> "", Mid(NNN_J100108, 1, 2).Replace("'", "''"), "") & "'"
+                        SQL &= ",J100308 = '" & If(NNN_J100108.Trim <> "", Mid(NNN_J100108, 3, 2).Replace("'", "''"), "") & "'"
+                        SQL &= ",J100408 = '" & If(NNN_J100108.Trim <> "", Mid(NNN_J100108, 5, 2).Replace("'", "''"), "") & "'"
                         If 年月日.Trim <> "" And NNN_J100108.Trim <> "" Then
-                            SQL &= ",J104008 = '" & Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J100108.Trim & "'") & "'"
+                            SQL &= ",J104008 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J100108.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             SQL &= ",J104008 = ''"
                         End If
                         SQL &= ",J104108 = " & Val(JISYFDW2(39, i))
                         SQL &= ",J104408 = " & Val(JISYFDW2(40, i)) / 100000
                         SQL &= ",J104508 = " & Val(JISYFDW2(41, i))
-                        SQL &= ",J100109 = '" & JISYFDW2(42, i) & "'"
-                        SQL &= ",J100209 = '" & If(NNN_J100109.Trim <> "", NNN_J100109.Substring(0, 2), "") & "'"
-                        SQL &= ",J100309 = '" & If(NNN_J100109.Trim <> "", NNN_J100109.Substring(2, 2), "") & "'"
-                        SQL &= ",J100409 = '" & If(NNN_J100109.Trim <> "", NNN_J100109.Substring(4, 2), "") & "'"
+                        SQL &= ",J100109 = '" & Replace(JISYFDW2(42, i), "'", "''") & "'"
+                        SQL &= ",J100209 = '" & If(NNN_J100109.Trim <> "", Mid(NNN_J100109, 1, 2).Replace("'", "''"), "") & "'"
+                        SQL &= ",J100309 = '" & If(NNN_J100109.Trim <> "", Mid(NNN_J100109, 3, 2).Replace("'", "''"), "") & "'"
+                        SQL &= ",J100409 = '" & If(NNN_J100109.Trim <> "", Mid(NNN_J100109, 5, 2).Replace("'", "''"), "") & "'"
                         If 年月日.Trim <> "" And NNN_J100109.Trim <> "" Then
-                            SQL &= ",J104009 = '" & Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J100109.Trim & "'") & "'"
+                            SQL &= ",J104009 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J100109.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             SQL &= ",J104009 = ''"
                         End If
@@ -172,108 +172,108 @@ Partial Public Class FPDCLASSjH30
                         SQL &= ",J1215 = " & Val(JISYFDW2(50, i))
                         SQL &= ",J2021 = " & Val(arW(0))
                         SQL &= ",J2031 = " & Val(arW(1))
-                        SQL &= ",J200101 = '" & arW(2) & "'"
-                        SQL &= ",J200201 = '" & If(NNN_J200101.Trim <> "", NNN_J200101.Substring(0, 2), "") & "'"
-                        SQL &= ",J200301 = '" & If(NNN_J200101.Trim <> "", NNN_J200101.Substring(2, 2), "") & "'"
-                        SQL &= ",J200401 = '" & If(NNN_J200101.Trim <> "", NNN_J200101.Substring(4, 2), "") & "'"
+                        SQL &= ",J200101 = '" & Replace(arW(2), "'", "''") & "'"
+                        SQL &= ",J200201 = '" & If(NNN_J200101.Trim <> "", Mid(NNN_J200101, 1, 2).Replace("'", "''"), "") & "'"
+                        SQL &= ",J200301 = '" & If(NNN_J200101.Trim <> "", Mid(NNN_J200101, 3, 2).Replace("'", "''"), "") & "'"
+                        SQL &= ",J200401 = '" & If(NNN_J200101.Trim <> "", Mid(NNN_J200101, 5, 2).Replace("'", "''"), "") & "'"
                         If 年月日.Trim <> "" And NNN_J200101.Trim <> "" Then
-                            SQL &= ",J204001 = '" & Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J200101.Trim & "'") & "'"
+                            SQL &= ",J204001 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J200101.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             SQL &= ",J204001 = ''"
                         End If
                         SQL &= ",J204101 = " & Val(arW(3))
                         SQL &= ",J204401 = " & Val(arW(4)) / 100000
                         SQL &= ",J204501 = " & Val(arW(5))
-                        SQL &= ",J200102 = '" & arW(6) & "'"
-                        SQL &= ",J200202 = '" & If(NNN_J200102.Trim <> "", NNN_J200102.Substring(0, 2), "") & "'"
-                        SQL &= ",J200302 = '" & If(NNN_J200102.Trim <> "", NNN_J200102.Substring(2, 2), "") & "'"
-                        SQL &= ",J200402 = '" & If(NNN_J200102.Trim <> "", NNN_J200102.Substring(4, 2), "") & "'"
+                        SQL &= ",J200102 = '" & Replace(arW(6), "'", "''") & "'"
+                        SQL &= ",J200202 = '" & If(NNN_J200102.Trim <> "", Mid(NNN_J200102, 1, 2).Replace("'", "''"), "") & "'"
+                        SQL &= ",J200302 = '" & If(NNN_J200102.Trim <> "", Mid(NNN_J200102, 3, 2).Replace("'", "''"), "") & "'"
+                        SQL &= ",J200402 = '" & If(NNN_J200102.Trim <> "", Mid(NNN_J200102, 5, 2).Replace("'", "''"), "") & "'"
                         If 年月日.Trim <> "" And NNN_J200102.Trim <> "" Then
-                            SQL &= ",J204002 = '" & Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J200102.Trim & "'") & "'"
+                            SQL &= ",J204002 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J200102.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             SQL &= ",J204002 = ''"
                         End If
                         SQL &= ",J204102 = " & Val(arW(7))
                         SQL &= ",J204402 = " & Val(arW(8)) / 100000
                         SQL &= ",J204502 = " & Val(arW(9))
-                        SQL &= ",J200103 = '" & arW(10) & "'"
-                        SQL &= ",J200203 = '" & If(NNN_J200103.Trim <> "", NNN_J200103.Substring(0, 2), "") & "'"
-                        SQL &= ",J200303 = '" & If(NNN_J200103.Trim <> "", NNN_J200103.Substring(2, 2), "") & "'"
-                        SQL &= ",J200403 = '" & If(NNN_J200103.Trim <> "", NNN_J200103.Substring(4, 2), "") & "'"
+                        SQL &= ",J200103 = '" & Replace(arW(10), "'", "''") & "'"
+                        SQL &= ",J200203 = '" & If(NNN_J200103.Trim <> "", Mid(NNN_J200103, 1, 2).Replace("'", "''"), "") & "'"
+                        SQL &= ",J200303 = '" & If(NNN_J200103.Trim <> "", Mid(NNN_J200103, 3, 2).Replace("'", "''"), "") & "'"
+                        SQL &= ",J200403 = '" & If(NNN_J200103.Trim <> "", Mid(NNN_J200103, 5, 2).Replace("'", "''"), "") & "'"
                         If 年月日.Trim <> "" And NNN_J200103.Trim <> "" Then
-                            SQL &= ",J204003 = '" & Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J200103.Trim & "'") & "'"
+                            SQL &= ",J204003 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J200103.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             SQL &= ",J204003 = ''"
                         End If
                         SQL &= ",J204103 = " & Val(arW(11))
                         SQL &= ",J204403 = " & Val(arW(12)) / 100000
                         SQL &= ",J204503 = " & Val(arW(13))
-                        SQL &= ",J200104 = '" & arW(14) & "'"
-                        SQL &= ",J200204 = '" & If(NNN_J200104.Trim <> "", NNN_J200104.Substring(0, 2), "") & "'"
-                        SQL &= ",J200304 = '" & If(NNN_J200104.Trim <> "", NNN_J200104.Substring(2, 2), "") & "'"
-                        SQL &= ",J200404 = '" & If(NNN_J200104.Trim <> "", NNN_J200104.Substring(4, 2), "") & "'"
+                        SQL &= ",J200104 = '" & Replace(arW(14), "'", "''") & "'"
+                        SQL &= ",J200204 = '" & If(NNN_J200104.Trim <> "", Mid(NNN_J200104, 1, 2).Replace("'", "''"), "") & "'"
+                        SQL &= ",J200304 = '" & If(NNN_J200104.Trim <> "", Mid(NNN_J200104, 3, 2).Replace("'", "''"), "") & "'"
+                        SQL &= ",J200404 = '" & If(NNN_J200104.Trim <> "", Mid(NNN_J200104, 5, 2).Replace("'", "''"), "") & "'"
                         If 年月日.Trim <> "" And NNN_J200104.Trim <> "" Then
-                            SQL &= ",J204004 = '" & Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J200104.Trim & "'") & "'"
+                            SQL &= ",J204004 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J200104.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             SQL &= ",J204004 = ''"
                         End If
                         SQL &= ",J204104 = " & Val(arW(15))
                         SQL &= ",J204404 = " & Val(arW(16)) / 100000
                         SQL &= ",J204504 = " & Val(arW(17))
-                        SQL &= ",J200105 = '" & arW(18) & "'"
-                        SQL &= ",J200205 = '" & If(NNN_J200105.Trim <> "", NNN_J200105.Substring(0, 2), "") & "'"
-                        SQL &= ",J200305 = '" & If(NNN_J200105.Trim <> "", NNN_J200105.Substring(2, 2), "") & "'"
-                        SQL &= ",J200405 = '" & If(NNN_J200105.Trim <> "", NNN_J200105.Substring(4, 2), "") & "'"
+                        SQL &= ",J200105 = '" & Replace(arW(18), "'", "''") & "'"
+                        SQL &= ",J200205 = '" & If(NNN_J200105.Trim <> "", Mid(NNN_J200105, 1, 2).Replace("'", "''"), "") & "'"
+                        SQL &= ",J200305 = '" & If(NNN_J200105.Trim <> "", Mid(NNN_J200105, 3, 2).Replace("'", "''"), "") & "'"
+                        SQL &= ",J200405 = '" & If(NNN_J200105.Trim <> "", Mid(NNN_J200105, 5, 2).Replace("'", "''"), "") & "'"
                         If 年月日.Trim <> "" And NNN_J200105.Trim <> "" Then
-                            SQL &= ",J204005 = '" & Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J200105.Trim & "'") & "'"
+                            SQL &= ",J204005 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J200105.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             SQL &= ",J204005 = ''"
                         End If
                         SQL &= ",J204105 = " & Val(arW(19))
                         SQL &= ",J204405 = " & Val(arW(20)) / 100000
                         SQL &= ",J204505 = " & Val(arW(21))
-                        SQL &= ",J200106 = '" & arW(22) & "'"
-                        SQL &= ",J200206 = '" & If(NNN_J200106.Trim <> "", NNN_J200106.Substring(0, 2), "") & "'"
-                        SQL &= ",J200306 = '" & If(NNN_J200106.Trim <> "", NNN_J200106.Substring(2, 2), "") & "'"
-                        SQL &= ",J200406 = '" & If(NNN_J200106.Trim <> "", NNN_J200106.Substring(4, 2), "") & "'"
+                        SQL &= ",J200106 = '" & Replace(arW(22), "'", "''") & "'"
+                        SQL &= ",J200206 = '" & If(NNN_J200106.Trim <> "", Mid(NNN_J200106, 1, 2).Replace("'", "''"), "") & "'"
+                        SQL &= ",J200306 = '" & If(NNN_J200106.Trim <> "", Mid(NNN_J200106, 3, 2).Replace("'", "''"), "") & "'"
+                        SQL &= ",J200406 = '" & If(NNN_J200106.Trim <> "", Mid(NNN_J200106, 5, 2).Replace("'", "''"), "") & "'"
                         If 年月日.Trim <> "" And NNN_J200106.Trim <> "" Then
-                            SQL &= ",J204006 = '" & Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J200106.Trim & "'") & "'"
+                            SQL &= ",J204006 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J200106.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             SQL &= ",J204006 = ''"
                         End If
                         SQL &= ",J204106 = " & Val(arW(23))
                         SQL &= ",J204406 = " & Val(arW(24)) / 100000
                         SQL &= ",J204506 = " & Val(arW(25))
-                        SQL &= ",J200107 = '" & arW(26) & "'"
-                        SQL &= ",J200207 = '" & If(NNN_J200107.Trim <> "", NNN_J200107.Substring(0, 2), "") & "'"
-                        SQL &= ",J200307 = '" & If(NNN_J200107.Trim <> "", NNN_J200107.Substring(2, 2), "") & "'"
-                        SQL &= ",J200407 = '" & If(NNN_J200107.Trim <> "", NNN_J200107.Substring(4, 2), "") & "'"
+                        SQL &= ",J200107 = '" & Replace(arW(26), "'", "''") & "'"
+                        SQL &= ",J200207 = '" & If(NNN_J200107.Trim <> "", Mid(NNN_J200107, 1, 2).Replace("'", "''"), "") & "'"
+                        SQL &= ",J200307 = '" & If(NNN_J200107.Trim <> "", Mid(NNN_J200107, 3, 2).Replace("'", "''"), "") & "'"
+                        SQL &= ",J200407 = '" & If(NNN_J200107.Trim <> "", Mid(NNN_J200107, 5, 2).Replace("'", "''"), "") & "'"
                         If 年月日.Trim <> "" And NNN_J200107.Trim <> "" Then
-                            SQL &= ",J204007 = '" & Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J200107.Trim & "'") & "'"
+                            SQL &= ",J204007 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J200107.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             SQL &= ",J204007 = ''"
                         End If
                         SQL &= ",J204107 = " & Val(arW(27))
                         SQL &= ",J204407 = " & Val(arW(28)) / 100000
                         SQL &= ",J204507 = " & Val(arW(29))
-                        SQL &= ",J200108 = '" & arW(30) & "'"
-                        SQL &= ",J200208 = '" & If(NNN_J200108.Trim <> "", NNN_J200108.Substring(0, 2), "") & "'"
-                        SQL &= ",J200308 = '" & If(NNN_J200108.Trim <> "", NNN_J200108.Substring(2, 2), "") & "'"
-                        SQL &= ",J200408 = '" & If(NNN_J200108.Trim <> "", NNN_J200108.Substring(4, 2), "") & "'"
+                        SQL &= ",J200108 = '" & Replace(arW(30), "'", "''") & "'"
+                        SQL &= ",J200208 = '" & If(NNN_J200108.Trim <> "", Mid(NNN_J200108, 1, 2).Replace("'", "''"), "") & "'"
+                        SQL &= ",J200308 = '" & If(NNN_J200108.Trim <> "", Mid(NNN_J200108, 3, 2).Replace("'", "''"), "") & "'"
+                        SQL &= ",J200408 = '" & If(NNN_J200108.Trim <> "", Mid(NNN_J200108, 5, 2).Replace("'", "''"), "") & "'"
                         If 年月日.Trim <> "" And NNN_J200108.Trim <> "" Then
-                            SQL &= ",J204008 = '" & Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J200108.Trim & "'") & "'"
+                            SQL &= ",J204008 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J200108.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             SQL &= ",J204008 = ''"
                         End If
                         SQL &= ",J204108 = " & Val(arW(31))
                         SQL &= ",J204408 = " & Val(arW(32)) / 100000
                         SQL &= ",J204508 = " & Val(arW(33))
-                        SQL &= ",J200109 = '" & arW(34) & "'"
-                        SQL &= ",J200209 = '" & If(NNN_J200109.Trim <> "", NNN_J200109.Substring(0, 2), "") & "'"
-                        SQL &= ",J200309 = '" & If(NNN_J200109.Trim <> "", NNN_J200109.Substring(2, 2), "") & "'"
-                        SQL &= ",J200409 = '" & If(NNN_J200109.Trim <> "", NNN_J200109.Substring(4, 2), "") & "'"
+                        SQL &= ",J200109 = '" & Replace(arW(34), "'", "''") & "'"
+                        SQL &= ",J200209 = '" & If(NNN_J200109.Trim <> "", Mid(NNN_J200109, 1, 2).Replace("'", "''"), "") & "'"
+                        SQL &= ",J200309 = '" & If(NNN_J200109.Trim <> "", Mid(NNN_J200109, 3, 2).Replace("'", "''"), "") & "'"
+                        SQL &= ",J200409 = '" & If(NNN_J200109.Trim <> "", Mid(NNN_J200109, 5, 2).Replace("'", "''"), "") & "'"
                         If 年月日.Trim <> "" And NNN_J200109.Trim <> "" Then
-                            SQL &= ",J204009 = '" & Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J200109.Trim & "'") & "'"
+                            SQL &= ",J204009 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J200109.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             SQL &= ",J204009 = ''"
                         End If
@@ -465,108 +465,108 @@ Partial Public Class FPDCLASSjH30
                             SQL &= ",'" & TTT_CHKKEY & "'"
                             SQL &= "," & Val(JISYFDW2(8, i))
                             SQL &= "," & Val(JISYFDW2(9, i))
-                            SQL &= ", '" & JISYFDW2(10, i) & "'"
-                            SQL &= ",'" & If(NNN_J100101.Trim <> "", NNN_J100101.Substring(0, 2), "") & "'"
-                            SQL &= ",'" & If(NNN_J100101.Trim <> "", NNN_J100101.Substring(2, 2), "") & "'"
-                            SQL &= ",'" & If(NNN_J100101.Trim <> "", NNN_J100101.Substring(4, 2), "") & "'"
+                            SQL &= ", '" & Replace(JISYFDW2(10, i), "'", "''") & "'"
+                            SQL &= ",'" & If(NNN_J100101.Trim <> "", Mid(NNN_J100101, 1, 2).Replace("'", "''"), "") & "'"
+                            SQL &= ",'" & If(NNN_J100101.Trim <> "", Mid(NNN_J100101, 3, 2).Replace("'", "''"), "") & "'"
+                            SQL &= ",'" & If(NNN_J100101.Trim <> "", Mid(NNN_J100101, 5, 2).Replace("'", "''"), "") & "'"
                             If 年月日.Trim <> "" And NNN_J100101.Trim <> "" Then
-                                SQL &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J100101.Trim & "'") & "'"
+                                SQL &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J100101.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SQL &= ",''"
                             End If
                             SQL &= "," & Val(JISYFDW2(11, i))
                             SQL &= "," & Val(JISYFDW2(12, i)) / 100000
                             SQL &= "," & Val(JISYFDW2(13, i))
-                            SQL &= ", '" & JISYFDW2(14, i) & "'"
-                            SQL &= ",'" & If(NNN_J100102.Trim <> "", NNN_J100102.Substring(0, 2), "") & "'"
-                            SQL &= ",'" & If(NNN_J100102.Trim <> "", NNN_J100102.Substring(2, 2), "") & "'"
-                            SQL &= ",'" & If(NNN_J100102.Trim <> "", NNN_J100102.Substring(4, 2), "") & "'"
+                            SQL &= ", '" & Replace(JISYFDW2(14, i), "'", "''") & "'"
+                            SQL &= ",'" & If(NNN_J100102.Trim <> "", Mid(NNN_J100102, 1, 2).Replace("'", "''"), "") & "'"
+                            SQL &= ",'" & If(NNN_J100102.Trim <> "", Mid(NNN_J100102, 3, 2).Replace("'", "''"), "") & "'"
+                            SQL &= ",'" & If(NNN_J100102.Trim <> "", Mid(NNN_J100102, 5, 2).Replace("'", "''"), "") & "'"
                             If 年月日.Trim <> "" And NNN_J100102.Trim <> "" Then
-                                SQL &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J100102.Trim & "'") & "'"
+                                SQL &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J100102.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SQL &= ",''"
                             End If
                             SQL &= "," & Val(JISYFDW2(15, i))
                             SQL &= "," & Val(JISYFDW2(16, i)) / 100000
                             SQL &= "," & Val(JISYFDW2(17, i))
-                            SQL &= ", '" & JISYFDW2(18, i) & "'"
-                            SQL &= ",'" & If(NNN_J100103.Trim <> "", NNN_J100103.Substring(0, 2), "") & "'"
-                            SQL &= ",'" & If(NNN_J100103.Trim <> "", NNN_J100103.Substring(2, 2), "") & "'"
-                            SQL &= ",'" & If(NNN_J100103.Trim <> "", NNN_J100103.Substring(4, 2), "") & "'"
+                            SQL &= ", '" & Replace(JISYFDW2(18, i), "'", "''") & "'"
+                            SQL &= ",'" & If(NNN_J100103.Trim <> "", Mid(NNN_J100103, 1, 2).Replace("'", "''"), "") & "'"
+                            SQL &= ",'" & If(NNN_J100103.Trim <> "", Mid(NNN_J100103, 3, 2).Replace("'", "''"), "") & "'"
+                            SQL &= ",'" & If(NNN_J100103.Trim <> "", Mid(NNN_J100103, 5, 2).Replace("'", "''"), "") & "'"
                             If 年月日.Trim <> "" And NNN_J100103.Trim <> "" Then
-                                SQL &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J100103.Trim & "'") & "'"
+                                SQL &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J100103.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SQL &= ",''"
                             End If
                             SQL &= "," & Val(JISYFDW2(19, i))
                             SQL &= "," & Val(JISYFDW2(20, i)) / 100000
                             SQL &= "," & Val(JISYFDW2(21, i))
-                            SQL &= ", '" & JISYFDW2(22, i) & "'"
-                            SQL &= ",'" & If(NNN_J100104.Trim <> "", NNN_J100104.Substring(0, 2), "") & "'"
-                            SQL &= ",'" & If(NNN_J100104.Trim <> "", NNN_J100104.Substring(2, 2), "") & "'"
-                            SQL &= ",'" & If(NNN_J100104.Trim <> "", NNN_J100104.Substring(4, 2), "") & "'"
+                            SQL &= ", '" & Replace(JISYFDW2(22, i), "'", "''") & "'"
+                            SQL &= ",'" & If(NNN_J100104.Trim <> "", Mid(NNN_J100104, 1, 2).Replace("'", "''"), "") & "'"
+                            SQL &= ",'" & If(NNN_J100104.Trim <> "", Mid(NNN_J100104, 3, 2).Replace("'", "''"), "") & "'"
+                            SQL &= ",'" & If(NNN_J100104.Trim <> "", Mid(NNN_J100104, 5, 2).Replace("'", "''"), "") & "'"
                             If 年月日.Trim <> "" And NNN_J100104.Trim <> "" Then
-                                SQL &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J100104.Trim & "'") & "'"
+                                SQL &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J100104.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SQL &= ",''"
                             End If
                             SQL &= "," & Val(JISYFDW2(23, i))
                             SQL &= "," & Val(JISYFDW2(24, i)) / 100000
                             SQL &= "," & Val(JISYFDW2(25, i))
-                            SQL &= ", '" & JISYFDW2(26, i) & "'"
-                            SQL &= ",'" & If(NNN_J100105.Trim <> "", NNN_J100105.Substring(0, 2), "") & "'"
-                            SQL &= ",'" & If(NNN_J100105.Trim <> "", NNN_J100105.Substring(2, 2), "") & "'"
-                            SQL &= ",'" & If(NNN_J100105.Trim <> "", NNN_J100105.Substring(4, 2), "") & "'"
+                            SQL &= ", '" & Replace(JISYFDW2(26, i), "'", "''") & "'"
+                            SQL &= ",'" & If(NNN_J100105.Trim <> "", Mid(NNN_J100105, 1, 2).Replace("'", "''"), "") & "'"
+                            SQL &= ",'" & If(NNN_J100105.Trim <> "", Mid(NNN_J100105, 3, 2).Replace("'", "''"), "") & "'"
+                            SQL &= ",'" & If(NNN_J100105.Trim <> "", Mid(NNN_J100105, 5, 2).Replace("'", "''"), "") & "'"
                             If 年月日.Trim <> "" And NNN_J100105.Trim <> "" Then
-                                SQL &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J100105.Trim & "'") & "'"
+                                SQL &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J100105.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SQL &= ",''"
                             End If
                             SQL &= "," & Val(JISYFDW2(27, i))
                             SQL &= "," & Val(JISYFDW2(28, i)) / 100000
                             SQL &= "," & Val(JISYFDW2(29, i))
-                            SQL &= ", '" & JISYFDW2(30, i) & "'"
-                            SQL &= ",'" & If(NNN_J100106.Trim <> "", NNN_J100106.Substring(0, 2), "") & "'"
-                            SQL &= ",'" & If(NNN_J100106.Trim <> "", NNN_J100106.Substring(2, 2), "") & "'"
-                            SQL &= ",'" & If(NNN_J100106.Trim <> "", NNN_J100106.Substring(4, 2), "") & "'"
+                            SQL &= ", '" & Replace(JISYFDW2(30, i), "'", "''") & "'"
+                            SQL &= ",'" & If(NNN_J100106.Trim <> "", Mid(NNN_J100106, 1, 2).Replace("'", "''"), "") & "'"
+                            SQL &= ",'" & If(NNN_J100106.Trim <> "", Mid(NNN_J100106, 3, 2).Replace("'", "''"), "") & "'"
+                            SQL &= ",'" & If(NNN_J100106.Trim <> "", Mid(NNN_J100106, 5, 2).Replace("'", "''"), "") & "'"
                             If 年月日.Trim <> "" And NNN_J100106.Trim <> "" Then
-                                SQL &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J100106.Trim & "'") & "'"
+                                SQL &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J100106.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SQL &= ",''"
                             End If
                             SQL &= "," & Val(JISYFDW2(31, i))
                             SQL &= "," & Val(JISYFDW2(32, i)) / 100000
                             SQL &= "," & Val(JISYFDW2(33, i))
-                            SQL &= ", '" & JISYFDW2(34, i) & "'"
-                            SQL &= ",'" & If(NNN_J100107.Trim <> "", NNN_J100107.Substring(0, 2), "") & "'"
-                            SQL &= ",'" & If(NNN_J100107.Trim <> "", NNN_J100107.Substring(2, 2), "") & "'"
-                            SQL &= ",'" & If(NNN_J100107.Trim <> "", NNN_J100107.Substring(4, 2), "") & "'"
+                            SQL &= ", '" & Replace(JISYFDW2(34, i), "'", "''") & "'"
+                            SQL &= ",'" & If(NNN_J100107.Trim <> "", Mid(NNN_J100107, 1, 2).Replace("'", "''"), "") & "'"
+                            SQL &= ",'" & If(NNN_J100107.Trim <> "", Mid(NNN_J100107, 3, 2).Replace("'", "''"), "") & "'"
+                            SQL &= ",'" & If(NNN_J100107.Trim <> "", Mid(NNN_J100107, 5, 2).Replace("'", "''"), "") & "'"
                             If 年月日.Trim <> "" And NNN_J100107.Trim <> "" Then
-                                SQL &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J100107.Trim & "'") & "'"
+                                SQL &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J100107.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SQL &= ",''"
                             End If
                             SQL &= "," & Val(JISYFDW2(35, i))
                             SQL &= "," & Val(JISYFDW2(36, i)) / 100000
                             SQL &= "," & Val(JISYFDW2(37, i))
-                            SQL &= ", '" & JISYFDW2(38, i) & "'"
-                            SQL &= ",'" & If(NNN_J100108.Trim <> "", NNN_J100108.Substring(0, 2), "") & "'"
-                            SQL &= ",'" & If(NNN_J100108.Trim <> "", NNN_J100108.Substring(2, 2), "") & "'"
-                            SQL &= ",'" & If(NNN_J100108.Trim <> "", NNN_J100108.Substring(4, 2), "") & "'"
+                            SQL &= ", '" & Replace(JISYFDW2(38, i), "'", "''") & "'"
+                            SQL &= ",'" & If(NNN_J100108.Trim <> "", Mid(NNN_J100108, 1, 2).Replace("'", "''"), "") & "'"
+                            SQL &= ",'" & If(NNN_J100108.Trim <> "", Mid(NNN_J100108, 3, 2).Replace("'", "''"), "") & "'"
+                            SQL &= ",'" & If(NNN_J100108.Trim <> "", Mid(NNN_J100108, 5, 2).Replace("'", "''"), "") & "'"
                             If 年月日.Trim <> "" And NNN_J100108.Trim <> "" Then
-                                SQL &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J100108.Trim & "'") & "'"
+                                SQL &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J100108.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SQL &= ",''"
                             End If
                             SQL &= "," & Val(JISYFDW2(39, i))
                             SQL &= "," & Val(JISYFDW2(40, i)) / 100000
                             SQL &= "," & Val(JISYFDW2(41, i))
-                            SQL &= ", '" & JISYFDW2(42, i) & "'"
-                            SQL &= ",'" & If(NNN_J100109.Trim <> "", NNN_J100109.Substring(0, 2), "") & "'"
-                            SQL &= ",'" & If(NNN_J100109.Trim <> "", NNN_J100109.Substring(2, 2), "") & "'"
-                            SQL &= ",'" & If(NNN_J100109.Trim <> "", NNN_J100109.Substring(4, 2), "") & "'"
+                            SQL &= ", '" & Replace(JISYFDW2(42, i), "'", "''") & "'"
+                            SQL &= ",'" & If(NNN_J100109.Trim <> "", Mid(NNN_J100109, 1, 2).Replace("'", "''"), "") & "'"
+                            SQL &= ",'" & If(NNN_J100109.Trim <> "", Mid(NNN_J100109, 3, 2).Replace("'", "''"), "") & "'"
+                            SQL &= ",'" & If(NNN_J100109.Trim <> "", Mid(NNN_J100109, 5, 2).Replace("'", "''"), "") & "'"
                             If 年月日.Trim <> "" And NNN_J100109.Trim <> "" Then
-                                SQL &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J100109.Trim & "'") & "'"
+                                SQL &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J100109.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SQL &= ",''"
                             End If
@@ -579,108 +579,108 @@ Partial Public Class FPDCLASSjH30
                             SQL &= "," & Val(JISYFDW2(50, i))
                             SQL &= "," & Val(arW(0))
                             SQL &= "," & Val(arW(1))
-                            SQL &= ", '" & arW(2) & "'"
-                            SQL &= ",'" & If(NNN_J200101.Trim <> "", NNN_J200101.Substring(0, 2), "") & "'"
-                            SQL &= ",'" & If(NNN_J200101.Trim <> "", NNN_J200101.Substring(2, 2), "") & "'"
-                            SQL &= ",'" & If(NNN_J200101.Trim <> "", NNN_J200101.Substring(4, 2), "") & "'"
+                            SQL &= ", '" & Replace(arW(2), "'", "''") & "'"
+                            SQL &= ",'" & If(NNN_J200101.Trim <> "", Mid(NNN_J200101, 1, 2).Replace("'", "''"), "") & "'"
+                            SQL &= ",'" & If(NNN_J200101.Trim <> "", Mid(NNN_J200101, 3, 2).Replace("'", "''"), "") & "'"
+                            SQL &= ",'" & If(NNN_J200101.Trim <> "", Mid(NNN_J200101, 5, 2).Replace("'", "''"), "") & "'"
                             If 年月日.Trim <> "" And NNN_J200101.Trim <> "" Then
-                                SQL &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J200101.Trim & "'") & "'"
+                                SQL &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J200101.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SQL &= ",''"
                             End If
                             SQL &= "," & Val(arW(3))
                             SQL &= "," & Val(arW(4)) / 100000
                             SQL &= "," & Val(arW(5))
-                            SQL &= ", '" & arW(6) & "'"
-                            SQL &= ",'" & If(NNN_J200102.Trim <> "", NNN_J200102.Substring(0, 2), "") & "'"
-                            SQL &= ",'" & If(NNN_J200102.Trim <> "", NNN_J200102.Substring(2, 2), "") & "'"
-                            SQL &= ",'" & If(NNN_J200102.Trim <> "", NNN_J200102.Substring(4, 2), "") & "'"
+                            SQL &= ", '" & Replace(arW(6), "'", "''") & "'"
+                            SQL &= ",'" & If(NNN_J200102.Trim <> "", Mid(NNN_J200102, 1, 2).Replace("'", "''"), "") & "'"
+                            SQL &= ",'" & If(NNN_J200102.Trim <> "", Mid(NNN_J200102, 3, 2).Replace("'", "''"), "") & "'"
+                            SQL &= ",'" & If(NNN_J200102.Trim <> "", Mid(NNN_J200102, 5, 2).Replace("'", "''"), "") & "'"
                             If 年月日.Trim <> "" And NNN_J200102.Trim <> "" Then
-                                SQL &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J200102.Trim & "'") & "'"
+                                SQL &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J200102.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SQL &= ",''"
                             End If
                             SQL &= "," & Val(arW(7))
                             SQL &= "," & Val(arW(8)) / 100000
                             SQL &= "," & Val(arW(9))
-                            SQL &= ", '" & arW(10) & "'"
-                            SQL &= ",'" & If(NNN_J200103.Trim <> "", NNN_J200103.Substring(0, 2), "") & "'"
-                            SQL &= ",'" & If(NNN_J200103.Trim <> "", NNN_J200103.Substring(2, 2), "") & "'"
-                            SQL &= ",'" & If(NNN_J200103.Trim <> "", NNN_J200103.Substring(4, 2), "") & "'"
+                            SQL &= ", '" & Replace(arW(10), "'", "''") & "'"
+                            SQL &= ",'" & If(NNN_J200103.Trim <> "", Mid(NNN_J200103, 1, 2).Replace("'", "''"), "") & "'"
+                            SQL &= ",'" & If(NNN_J200103.Trim <> "", Mid(NNN_J200103, 3, 2).Replace("'", "''"), "") & "'"
+                            SQL &= ",'" & If(NNN_J200103.Trim <> "", Mid(NNN_J200103, 5, 2).Replace("'", "''"), "") & "'"
                             If 年月日.Trim <> "" And NNN_J200103.Trim <> "" Then
-                                SQL &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J200103.Trim & "'") & "'"
+                                SQL &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J200103.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SQL &= ",''"
                             End If
                             SQL &= "," & Val(arW(11))
                             SQL &= "," & Val(arW(12)) / 100000
                             SQL &= "," & Val(arW(13))
-                            SQL &= ", '" & arW(14) & "'"
-                            SQL &= ",'" & If(NNN_J200104.Trim <> "", NNN_J200104.Substring(0, 2), "") & "'"
-                            SQL &= ",'" & If(NNN_J200104.Trim <> "", NNN_J200104.Substring(2, 2), "") & "'"
-                            SQL &= ",'" & If(NNN_J200104.Trim <> "", NNN_J200104.Substring(4, 2), "") & "'"
+                            SQL &= ", '" & Replace(arW(14), "'", "''") & "'"
+                            SQL &= ",'" & If(NNN_J200104.Trim <> "", Mid(NNN_J200104, 1, 2).Replace("'", "''"), "") & "'"
+                            SQL &= ",'" & If(NNN_J200104.Trim <> "", Mid(NNN_J200104, 3, 2).Replace("'", "''"), "") & "'"
+                            SQL &= ",'" & If(NNN_J200104.Trim <> "", Mid(NNN_J200104, 5, 2).Replace("'", "''"), "") & "'"
                             If 年月日.Trim <> "" And NNN_J200104.Trim <> "" Then
-                                SQL &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J200104.Trim & "'") & "'"
+                                SQL &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J200104.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SQL &= ",''"
                             End If
                             SQL &= "," & Val(arW(15))
                             SQL &= "," & Val(arW(16)) / 100000
                             SQL &= "," & Val(arW(17))
-                            SQL &= ", '" & arW(18) & "'"
-                            SQL &= ",'" & If(NNN_J200105.Trim <> "", NNN_J200105.Substring(0, 2), "") & "'"
-                            SQL &= ",'" & If(NNN_J200105.Trim <> "", NNN_J200105.Substring(2, 2), "") & "'"
-                            SQL &= ",'" & If(NNN_J200105.Trim <> "", NNN_J200105.Substring(4, 2), "") & "'"
+                            SQL &= ", '" & Replace(arW(18), "'", "''") & "'"
+                            SQL &= ",'" & If(NNN_J200105.Trim <> "", Mid(NNN_J200105, 1, 2).Replace("'", "''"), "") & "'"
+                            SQL &= ",'" & If(NNN_J200105.Trim <> "", Mid(NNN_J200105, 3, 2).Replace("'", "''"), "") & "'"
+                            SQL &= ",'" & If(NNN_J200105.Trim <> "", Mid(NNN_J200105, 5, 2).Replace("'", "''"), "") & "'"
                             If 年月日.Trim <> "" And NNN_J200105.Trim <> "" Then
-                                SQL &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J200105.Trim & "'") & "'"
+                                SQL &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J200105.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SQL &= ",''"
                             End If
                             SQL &= "," & Val(arW(19))
                             SQL &= "," & Val(arW(20)) / 100000
                             SQL &= "," & Val(arW(21))
-                            SQL &= ", '" & arW(22) & "'"
-                            SQL &= ",'" & If(NNN_J200106.Trim <> "", NNN_J200106.Substring(0, 2), "") & "'"
-                            SQL &= ",'" & If(NNN_J200106.Trim <> "", NNN_J200106.Substring(2, 2), "") & "'"
-                            SQL &= ",'" & If(NNN_J200106.Trim <> "", NNN_J200106.Substring(4, 2), "") & "'"
+                            SQL &= ", '" & Replace(arW(22), "'", "''") & "'"
+                            SQL &= ",'" & If(NNN_J200106.Trim <> "", Mid(NNN_J200106, 1, 2).Replace("'", "''"), "") & "'"
+                            SQL &= ",'" & If(NNN_J200106.Trim <> "", Mid(NNN_J200106, 3, 2).Replace("'", "''"), "") & "'"
+                            SQL &= ",'" & If(NNN_J200106.Trim <> "", Mid(NNN_J200106, 5, 2).Replace("'", "''"), "") & "'"
                             If 年月日.Trim <> "" And NNN_J200106.Trim <> "" Then
-                                SQL &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J200106.Trim & "'") & "'"
+                                SQL &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J200106.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SQL &= ",''"
                             End If
                             SQL &= "," & Val(arW(23))
                             SQL &= "," & Val(arW(24)) / 100000
                             SQL &= "," & Val(arW(25))
-                            SQL &= ", '" & arW(26) & "'"
-                            SQL &= ",'" & If(NNN_J200107.Trim <> "", NNN_J200107.Substring(0, 2), "") & "'"
-                            SQL &= ",'" & If(NNN_J200107.Trim <> "", NNN_J200107.Substring(2, 2), "") & "'"
-                            SQL &= ",'" & If(NNN_J200107.Trim <> "", NNN_J200107.Substring(4, 2), "") & "'"
+                            SQL &= ", '" & Replace(arW(26), "'", "''") & "'"
+                            SQL &= ",'" & If(NNN_J200107.Trim <> "", Mid(NNN_J200107, 1, 2).Replace("'", "''"), "") & "'"
+                            SQL &= ",'" & If(NNN_J200107.Trim <> "", Mid(NNN_J200107, 3, 2).Replace("'", "''"), "") & "'"
+                            SQL &= ",'" & If(NNN_J200107.Trim <> "", Mid(NNN_J200107, 5, 2).Replace("'", "''"), "") & "'"
                             If 年月日.Trim <> "" And NNN_J200107.Trim <> "" Then
-                                SQL &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J200107.Trim & "'") & "'"
+                                SQL &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J200107.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SQL &= ",''"
                             End If
                             SQL &= "," & Val(arW(27))
                             SQL &= "," & Val(arW(28)) / 100000
                             SQL &= "," & Val(arW(29))
-                            SQL &= ", '" & arW(30) & "'"
-                            SQL &= ",'" & If(NNN_J200108.Trim <> "", NNN_J200108.Substring(0, 2), "") & "'"
-                            SQL &= ",'" & If(NNN_J200108.Trim <> "", NNN_J200108.Substring(2, 2), "") & "'"
-                            SQL &= ",'" & If(NNN_J200108.Trim <> "", NNN_J200108.Substring(4, 2), "") & "'"
+                            SQL &= ", '" & Replace(arW(30), "'", "''") & "'"
+                            SQL &= ",'" & If(NNN_J200108.Trim <> "", Mid(NNN_J200108, 1, 2).Replace("'", "''"), "") & "'"
+                            SQL &= ",'" & If(NNN_J200108.Trim <> "", Mid(NNN_J200108, 3, 2).Replace("'", "''"), "") & "'"
+                            SQL &= ",'" & If(NNN_J200108.Trim <> "", Mid(NNN_J200108, 5, 2).Replace("'", "''"), "") & "'"
                             If 年月日.Trim <> "" And NNN_J200108.Trim <> "" Then
-                                SQL &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J200108.Trim & "'") & "'"
+                                SQL &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J200108.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SQL &= ",''"
                             End If
                             SQL &= "," & Val(arW(31))
                             SQL &= "," & Val(arW(32)) / 100000
                             SQL &= "," & Val(arW(33))
-                            SQL &= ", '" & arW(34) & "'"
-                            SQL &= ",'" & If(NNN_J200109.Trim <> "", NNN_J200109.Substring(0, 2), "") & "'"
-                            SQL &= ",'" & If(NNN_J200109.Trim <> "", NNN_J200109.Substring(2, 2), "") & "'"
-                            SQL &= ",'" & If(NNN_J200109.Trim <> "", NNN_J200109.Substring(4, 2), "") & "'"
+                            SQL &= ", '" & Replace(arW(34), "'", "''") & "'"
+                            SQL &= ",'" & If(NNN_J200109.Trim <> "", Mid(NNN_J200109, 1, 2).Replace("'", "''"), "") & "'"
+                            SQL &= ",'" & If(NNN_J200109.Trim <> "", Mid(NNN_J200109, 3, 2).Replace("'", "''"), "") & "'"
+                            SQL &= ",'" & If(NNN_J200109.Trim <> "", Mid(NNN_J200109, 5, 2).Replace("'", "''"), "") & "'"
                             If 年月日.Trim <> "" And NNN_J200109.Trim <> "" Then
-                                SQL &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J200109.Trim & "'") & "'"
+                                SQL &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & NNN_J200109.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SQL &= ",''"
                             End If

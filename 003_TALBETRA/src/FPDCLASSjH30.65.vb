@@ -89,9 +89,9 @@ Partial Public Class FPDCLASSjH30
                         strSQL2 = strSQL2 & ",J3021 = " & Val(JISYFDW2(8, i4))
                         strSQL2 = strSQL2 & ",J3031 = " & Val(JISYFDW2(9, i4))
                         strSQL2 = strSQL2 & ",J300101 = '" & SQL文字列値(JISYFDW2(10, i4)) & "'"
-                        strSQL2 = strSQL2 & ",J300201 = '" & SQL文字列値(If(w事業番号109_01.Trim() <> "", w事業番号109_01.Substring(0, 2), "")) & "'"
-                        strSQL2 = strSQL2 & ",J300301 = '" & SQL文字列値(If(w事業番号109_01.Trim() <> "", w事業番号109_01.Substring(2, 2), "")) & "'"
-                        strSQL2 = strSQL2 & ",J300401 = '" & SQL文字列値(If(w事業番号109_01.Trim() <> "", w事業番号109_01.Substring(4, 2), "")) & "'"
+                        strSQL2 = strSQL2 & ",J300201 = '" & SQL文字列値(If(w事業番号109_01.Trim() <> "", Mid(w事業番号109_01, 1, 2), "")) & "'"
+                        strSQL2 = strSQL2 & ",J300301 = '" & SQL文字列値(If(w事業番号109_01.Trim() <> "", Mid(w事業番号109_01, 3, 2), "")) & "'"
+                        strSQL2 = strSQL2 & ",J300401 = '" & SQL文字列値(If(w事業番号109_01.Trim() <> "", Mid(w事業番号109_01, 5, 2), "")) & "'"
                         If w開始日.Trim() <> "" And w事業番号109_01.Trim() <> "" Then
                             strSQL2 = strSQL2 & ",J304001 = '" & SQL文字列値(Refer("附表事業名", "中名称",
                                                                        "NENDO='" & w年度 & "' AND " &
@@ -104,9 +104,9 @@ Partial Public Class FPDCLASSjH30
                         strSQL2 = strSQL2 & ",J304401 = " & Val(JISYFDW2(12, i4)) / 100000
                         strSQL2 = strSQL2 & ",J304501 = " & Val(JISYFDW2(13, i4))
                         strSQL2 = strSQL2 & ",J300102 = '" & SQL文字列値(JISYFDW2(14, i4)) & "'"
-                        strSQL2 = strSQL2 & ",J300202 = '" & SQL文字列値(If(w事業番号109_02.Trim() <> "", w事業番号109_02.Substring(0, 2), "")) & "'"
-                        strSQL2 = strSQL2 & ",J300302 = '" & SQL文字列値(If(w事業番号109_02.Trim() <> "", w事業番号109_02.Substring(2, 2), "")) & "'"
-                        strSQL2 = strSQL2 & ",J300402 = '" & SQL文字列値(If(w事業番号109_02.Trim() <> "", w事業番号109_02.Substring(4, 2), "")) & "'"
+                        strSQL2 = strSQL2 & ",J300202 = '" & SQL文字列値(If(w事業番号109_02.Trim() <> "", Mid(w事業番号109_02, 1, 2), "")) & "'"
+                        strSQL2 = strSQL2 & ",J300302 = '" & SQL文字列値(If(w事業番号109_02.Trim() <> "", Mid(w事業番号109_02, 3, 2), "")) & "'"
+                        strSQL2 = strSQL2 & ",J300402 = '" & SQL文字列値(If(w事業番号109_02.Trim() <> "", Mid(w事業番号109_02, 5, 2), "")) & "'"
                         If w開始日.Trim() <> "" And w事業番号109_02.Trim() <> "" Then
                             strSQL2 = strSQL2 & ",J304002 = '" & SQL文字列値(Refer("附表事業名", "中名称",
                                                                        "NENDO='" & w年度 & "' AND " &
@@ -119,9 +119,9 @@ Partial Public Class FPDCLASSjH30
                         strSQL2 = strSQL2 & ",J304402 = " & Val(JISYFDW2(16, i4)) / 100000
                         strSQL2 = strSQL2 & ",J304502 = " & Val(JISYFDW2(17, i4))
                         strSQL2 = strSQL2 & ",J300103 = '" & SQL文字列値(JISYFDW2(18, i4)) & "'"
-                        strSQL2 = strSQL2 & ",J300203 = '" & SQL文字列値(If(w事業番号109_03.Trim() <> "", w事業番号109_03.Substring(0, 2), "")) & "'"
-                        strSQL2 = strSQL2 & ",J300303 = '" & SQL文字列値(If(w事業番号109_03.Trim() <> "", w事業番号109_03.Substring(2, 2), "")) & "'"
-                        strSQL2 = strSQL2 & ",J300403 = '" & SQL文字列値(If(w事業番号109_03.Trim() <> "", w事業番号109_03.Substring(4, 2), "")) & "'"
+                        strSQL2 = strSQL2 & ",J300203 = '" & SQL文字列値(If(w事業番号109_03.Trim() <> "", Mid(w事業番号109_03, 1, 2), "")) & "'"
+                        strSQL2 = strSQL2 & ",J300303 = '" & SQL文字列値(If(w事業番号109_03.Trim() <> "", Mid(w事業番号109_03, 3, 2), "")) & "'"
+                        strSQL2 = strSQL2 & ",J300403 = '" & SQL文字列値(If(w事業番号109_03.Trim() <> "", Mid(w事業番号109_03, 5, 2), "")) & "'"
                         If w開始日.Trim() <> "" And w事業番号109_03.Trim() <> "" Then
                             strSQL2 = strSQL2 & ",J304003 = '" & SQL文字列値(Refer("附表事業名", "中名称",
                                                                        "NENDO='" & w年度 & "' AND " &
@@ -134,9 +134,9 @@ Partial Public Class FPDCLASSjH30
                         strSQL2 = strSQL2 & ",J304403 = " & Val(JISYFDW2(20, i4)) / 100000
                         strSQL2 = strSQL2 & ",J304503 = " & Val(JISYFDW2(21, i4))
                         strSQL2 = strSQL2 & ",J300104 = '" & SQL文字列値(JISYFDW2(22, i4)) & "'"
-                        strSQL2 = strSQL2 & ",J300204 = '" & SQL文字列値(If(w事業番号109_04.Trim() <> "", w事業番号109_04.Substring(0, 2), "")) & "'"
-                        strSQL2 = strSQL2 & ",J300304 = '" & SQL文字列値(If(w事業番号109_04.Trim() <> "", w事業番号109_04.Substring(2, 2), "")) & "'"
-                        strSQL2 = strSQL2 & ",J300404 = '" & SQL文字列値(If(w事業番号109_04.Trim() <> "", w事業番号109_04.Substring(4, 2), "")) & "'"
+                        strSQL2 = strSQL2 & ",J300204 = '" & SQL文字列値(If(w事業番号109_04.Trim() <> "", Mid(w事業番号109_04, 1, 2), "")) & "'"
+                        strSQL2 = strSQL2 & ",J300304 = '" & SQL文字列値(If(w事業番号109_04.Trim() <> "", Mid(w事業番号109_04, 3, 2), "")) & "'"
+                        strSQL2 = strSQL2 & ",J300404 = '" & SQL文字列値(If(w事業番号109_04.Trim() <> "", Mid(w事業番号109_04, 5, 2), "")) & "'"
                         If w開始日.Trim() <> "" And w事業番号109_04.Trim() <> "" Then
                             strSQL2 = strSQL2 & ",J304004 = '" & SQL文字列値(Refer("附表事業名", "中名称",
                                                                        "NENDO='" & w年度 & "' AND " &
@@ -149,9 +149,9 @@ Partial Public Class FPDCLASSjH30
                         strSQL2 = strSQL2 & ",J304404 = " & Val(JISYFDW2(24, i4)) / 100000
                         strSQL2 = strSQL2 & ",J304504 = " & Val(JISYFDW2(25, i4))
                         strSQL2 = strSQL2 & ",J300105 = '" & SQL文字列値(JISYFDW2(26, i4)) & "'"
-                        strSQL2 = strSQL2 & ",J300205 = '" & SQL文字列値(If(w事業番号109_05.Trim() <> "", w事業番号109_05.Substring(0, 2), "")) & "'"
-                        strSQL2 = strSQL2 & ",J300305 = '" & SQL文字列値(If(w事業番号109_05.Trim() <> "", w事業番号109_05.Substring(2, 2), "")) & "'"
-                        strSQL2 = strSQL2 & ",J300405 = '" & SQL文字列値(If(w事業番号109_05.Trim() <> "", w事業番号109_05.Substring(4, 2), "")) & "'"
+                        strSQL2 = strSQL2 & ",J300205 = '" & SQL文字列値(If(w事業番号109_05.Trim() <> "", Mid(w事業番号109_05, 1, 2), "")) & "'"
+                        strSQL2 = strSQL2 & ",J300305 = '" & SQL文字列値(If(w事業番号109_05.Trim() <> "", Mid(w事業番号109_05, 3, 2), "")) & "'"
+                        strSQL2 = strSQL2 & ",J300405 = '" & SQL文字列値(If(w事業番号109_05.Trim() <> "", Mid(w事業番号109_05, 5, 2), "")) & "'"
                         If w開始日.Trim() <> "" And w事業番号109_05.Trim() <> "" Then
                             strSQL2 = strSQL2 & ",J304005 = '" & SQL文字列値(Refer("附表事業名", "中名称",
                                                                        "NENDO='" & w年度 & "' AND " &
@@ -164,9 +164,9 @@ Partial Public Class FPDCLASSjH30
                         strSQL2 = strSQL2 & ",J304405 = " & Val(JISYFDW2(28, i4)) / 100000
                         strSQL2 = strSQL2 & ",J304505 = " & Val(JISYFDW2(29, i4))
                         strSQL2 = strSQL2 & ",J300106 = '" & SQL文字列値(JISYFDW2(30, i4)) & "'"
-                        strSQL2 = strSQL2 & ",J300206 = '" & SQL文字列値(If(w事業番号109_06.Trim() <> "", w事業番号109_06.Substring(0, 2), "")) & "'"
-                        strSQL2 = strSQL2 & ",J300306 = '" & SQL文字列値(If(w事業番号109_06.Trim() <> "", w事業番号109_06.Substring(2, 2), "")) & "'"
-                        strSQL2 = strSQL2 & ",J300406 = '" & SQL文字列値(If(w事業番号109_06.Trim() <> "", w事業番号109_06.Substring(4, 2), "")) & "'"
+                        strSQL2 = strSQL2 & ",J300206 = '" & SQL文字列値(If(w事業番号109_06.Trim() <> "", Mid(w事業番号109_06, 1, 2), "")) & "'"
+                        strSQL2 = strSQL2 & ",J300306 = '" & SQL文字列値(If(w事業番号109_06.Trim() <> "", Mid(w事業番号109_06, 3, 2), "")) & "'"
+                        strSQL2 = strSQL2 & ",J300406 = '" & SQL文字列値(If(w事業番号109_06.Trim() <> "", Mid(w事業番号109_06, 5, 2), "")) & "'"
                         If w開始日.Trim() <> "" And w事業番号109_06.Trim() <> "" Then
                             strSQL2 = strSQL2 & ",J304006 = '" & SQL文字列値(Refer("附表事業名", "中名称",
                                                                        "NENDO='" & w年度 & "' AND " &
@@ -179,9 +179,9 @@ Partial Public Class FPDCLASSjH30
                         strSQL2 = strSQL2 & ",J304406 = " & Val(JISYFDW2(32, i4)) / 100000
                         strSQL2 = strSQL2 & ",J304506 = " & Val(JISYFDW2(33, i4))
                         strSQL2 = strSQL2 & ",J300107 = '" & SQL文字列値(JISYFDW2(34, i4)) & "'"
-                        strSQL2 = strSQL2 & ",J300207 = '" & SQL文字列値(If(w事業番号109_07.Trim() <> "", w事業番号109_07.Substring(0, 2), "")) & "'"
-                        strSQL2 = strSQL2 & ",J300307 = '" & SQL文字列値(If(w事業番号109_07.Trim() <> "", w事業番号109_07.Substring(2, 2), "")) & "'"
-                        strSQL2 = strSQL2 & ",J300407 = '" & SQL文字列値(If(w事業番号109_07.Trim() <> "", w事業番号109_07.Substring(4, 2), "")) & "'"
+                        strSQL2 = strSQL2 & ",J300207 = '" & SQL文字列値(If(w事業番号109_07.Trim() <> "", Mid(w事業番号109_07, 1, 2), "")) & "'"
+                        strSQL2 = strSQL2 & ",J300307 = '" & SQL文字列値(If(w事業番号109_07.Trim() <> "", Mid(w事業番号109_07, 3, 2), "")) & "'"
+                        strSQL2 = strSQL2 & ",J300407 = '" & SQL文字列値(If(w事業番号109_07.Trim() <> "", Mid(w事業番号109_07, 5, 2), "")) & "'"
                         If w開始日.Trim() <> "" And w事業番号109_07.Trim() <> "" Then
                             strSQL2 = strSQL2 & ",J304007 = '" & SQL文字列値(Refer("附表事業名", "中名称",
                                                                        "NENDO='" & w年度 & "' AND " &
@@ -200,9 +200,9 @@ Partial Public Class FPDCLASSjH30
                         strSQL2 = strSQL2 & ",J4021 = " & Val(f(0))
                         strSQL2 = strSQL2 & ",J4031 = " & Val(f(1))
                         strSQL2 = strSQL2 & ",J400101 = '" & SQL文字列値(f(2)) & "'"
-                        strSQL2 = strSQL2 & ",J400201 = '" & SQL文字列値(If(w事業番号109_14_01.Trim() <> "", w事業番号109_14_01.Substring(0, 2), "")) & "'"
-                        strSQL2 = strSQL2 & ",J400301 = '" & SQL文字列値(If(w事業番号109_14_01.Trim() <> "", w事業番号109_14_01.Substring(2, 2), "")) & "'"
-                        strSQL2 = strSQL2 & ",J400401 = '" & SQL文字列値(If(w事業番号109_14_01.Trim() <> "", w事業番号109_14_01.Substring(4, 2), "")) & "'"
+                        strSQL2 = strSQL2 & ",J400201 = '" & SQL文字列値(If(w事業番号109_14_01.Trim() <> "", Mid(w事業番号109_14_01, 1, 2), "")) & "'"
+                        strSQL2 = strSQL2 & ",J400301 = '" & SQL文字列値(If(w事業番号109_14_01.Trim() <> "", Mid(w事業番号109_14_01, 3, 2), "")) & "'"
+                        strSQL2 = strSQL2 & ",J400401 = '" & SQL文字列値(If(w事業番号109_14_01.Trim() <> "", Mid(w事業番号109_14_01, 5, 2), "")) & "'"
                         If w開始日.Trim() <> "" And w事業番号109_14_01.Trim() <> "" Then
                             strSQL2 = strSQL2 & ",J404001 = '" & SQL文字列値(Refer("附表事業名", "中名称",
                                                                        "NENDO='" & w年度 & "' AND " &
@@ -215,9 +215,9 @@ Partial Public Class FPDCLASSjH30
                         strSQL2 = strSQL2 & ",J404401 = " & Val(f(4)) / 100000
                         strSQL2 = strSQL2 & ",J404501 = " & Val(f(5))
                         strSQL2 = strSQL2 & ",J400102 = '" & SQL文字列値(f(6)) & "'"
-                        strSQL2 = strSQL2 & ",J400202 = '" & SQL文字列値(If(w事業番号109_14_02.Trim() <> "", w事業番号109_14_02.Substring(0, 2), "")) & "'"
-                        strSQL2 = strSQL2 & ",J400302 = '" & SQL文字列値(If(w事業番号109_14_02.Trim() <> "", w事業番号109_14_02.Substring(2, 2), "")) & "'"
-                        strSQL2 = strSQL2 & ",J400402 = '" & SQL文字列値(If(w事業番号109_14_02.Trim() <> "", w事業番号109_14_02.Substring(4, 2), "")) & "'"
+                        strSQL2 = strSQL2 & ",J400202 = '" & SQL文字列値(If(w事業番号109_14_02.Trim() <> "", Mid(w事業番号109_14_02, 1, 2), "")) & "'"
+                        strSQL2 = strSQL2 & ",J400302 = '" & SQL文字列値(If(w事業番号109_14_02.Trim() <> "", Mid(w事業番号109_14_02, 3, 2), "")) & "'"
+                        strSQL2 = strSQL2 & ",J400402 = '" & SQL文字列値(If(w事業番号109_14_02.Trim() <> "", Mid(w事業番号109_14_02, 5, 2), "")) & "'"
                         If w開始日.Trim() <> "" And w事業番号109_14_02.Trim() <> "" Then
                             strSQL2 = strSQL2 & ",J404002 = '" & SQL文字列値(Refer("附表事業名", "中名称",
                                                                        "NENDO='" & w年度 & "' AND " &
@@ -230,9 +230,9 @@ Partial Public Class FPDCLASSjH30
                         strSQL2 = strSQL2 & ",J404402 = " & Val(f(8)) / 100000
                         strSQL2 = strSQL2 & ",J404502 = " & Val(f(9))
                         strSQL2 = strSQL2 & ",J400103 = '" & SQL文字列値(f(10)) & "'"
-                        strSQL2 = strSQL2 & ",J400203 = '" & SQL文字列値(If(w事業番号109_14_03.Trim() <> "", w事業番号109_14_03.Substring(0, 2), "")) & "'"
-                        strSQL2 = strSQL2 & ",J400303 = '" & SQL文字列値(If(w事業番号109_14_03.Trim() <> "", w事業番号109_14_03.Substring(2, 2), "")) & "'"
-                        strSQL2 = strSQL2 & ",J400403 = '" & SQL文字列値(If(w事業番号109_14_03.Trim() <> "", w事業番号109_14_03.Substring(4, 2), "")) & "'"
+                        strSQL2 = strSQL2 & ",J400203 = '" & SQL文字列値(If(w事業番号109_14_03.Trim() <> "", Mid(w事業番号109_14_03, 1, 2), "")) & "'"
+                        strSQL2 = strSQL2 & ",J400303 = '" & SQL文字列値(If(w事業番号109_14_03.Trim() <> "", Mid(w事業番号109_14_03, 3, 2), "")) & "'"
+                        strSQL2 = strSQL2 & ",J400403 = '" & SQL文字列値(If(w事業番号109_14_03.Trim() <> "", Mid(w事業番号109_14_03, 5, 2), "")) & "'"
                         If w開始日.Trim() <> "" And w事業番号109_14_03.Trim() <> "" Then
                             strSQL2 = strSQL2 & ",J404003 = '" & SQL文字列値(Refer("附表事業名", "中名称",
                                                                        "NENDO='" & w年度 & "' AND " &
@@ -245,9 +245,9 @@ Partial Public Class FPDCLASSjH30
                         strSQL2 = strSQL2 & ",J404403 = " & Val(f(12)) / 100000
                         strSQL2 = strSQL2 & ",J404503 = " & Val(f(13))
                         strSQL2 = strSQL2 & ",J400104 = '" & SQL文字列値(f(14)) & "'"
-                        strSQL2 = strSQL2 & ",J400204 = '" & SQL文字列値(If(w事業番号109_21_01.Trim() <> "", w事業番号109_21_01.Substring(0, 2), "")) & "'"
-                        strSQL2 = strSQL2 & ",J400304 = '" & SQL文字列値(If(w事業番号109_21_01.Trim() <> "", w事業番号109_21_01.Substring(2, 2), "")) & "'"
-                        strSQL2 = strSQL2 & ",J400404 = '" & SQL文字列値(If(w事業番号109_21_01.Trim() <> "", w事業番号109_21_01.Substring(4, 2), "")) & "'"
+                        strSQL2 = strSQL2 & ",J400204 = '" & SQL文字列値(If(w事業番号109_21_01.Trim() <> "", Mid(w事業番号109_21_01, 1, 2), "")) & "'"
+                        strSQL2 = strSQL2 & ",J400304 = '" & SQL文字列値(If(w事業番号109_21_01.Trim() <> "", Mid(w事業番号109_21_01, 3, 2), "")) & "'"
+                        strSQL2 = strSQL2 & ",J400404 = '" & SQL文字列値(If(w事業番号109_21_01.Trim() <> "", Mid(w事業番号109_21_01, 5, 2), "")) & "'"
                         If w開始日.Trim() <> "" And w事業番号109_21_01.Trim() <> "" Then
                             strSQL2 = strSQL2 & ",J404004 = '" & SQL文字列値(Refer("附表事業名", "中名称",
                                                                        "NENDO='" & w年度 & "' AND " &
@@ -260,9 +260,9 @@ Partial Public Class FPDCLASSjH30
                         strSQL2 = strSQL2 & ",J404404 = " & Val(f(16)) / 100000
                         strSQL2 = strSQL2 & ",J404504 = " & Val(f(17))
                         strSQL2 = strSQL2 & ",J400105 = '" & SQL文字列値(f(18)) & "'"
-                        strSQL2 = strSQL2 & ",J400205 = '" & SQL文字列値(If(w事業番号109_21_02.Trim() <> "", w事業番号109_21_02.Substring(0, 2), "")) & "'"
-                        strSQL2 = strSQL2 & ",J400305 = '" & SQL文字列値(If(w事業番号109_21_02.Trim() <> "", w事業番号109_21_02.Substring(2, 2), "")) & "'"
-                        strSQL2 = strSQL2 & ",J400405 = '" & SQL文字列値(If(w事業番号109_21_02.Trim() <> "", w事業番号109_21_02.Substring(4, 2), "")) & "'"
+                        strSQL2 = strSQL2 & ",J400205 = '" & SQL文字列値(If(w事業番号109_21_02.Trim() <> "", Mid(w事業番号109_21_02, 1, 2), "")) & "'"
+                        strSQL2 = strSQL2 & ",J400305 = '" & SQL文字列値(If(w事業番号109_21_02.Trim() <> "", Mid(w事業番号109_21_02, 3, 2), "")) & "'"
+                        strSQL2 = strSQL2 & ",J400405 = '" & SQL文字列値(If(w事業番号109_21_02.Trim() <> "", Mid(w事業番号109_21_02, 5, 2), "")) & "'"
                         If w開始日.Trim() <> "" And w事業番号109_21_02.Trim() <> "" Then
                             strSQL2 = strSQL2 & ",J404005 = '" & SQL文字列値(Refer("附表事業名", "中名称",
                                                                        "NENDO='" & w年度 & "' AND " &
@@ -275,9 +275,9 @@ Partial Public Class FPDCLASSjH30
                         strSQL2 = strSQL2 & ",J404405 = " & Val(f(20)) / 100000
                         strSQL2 = strSQL2 & ",J404505 = " & Val(f(21))
                         strSQL2 = strSQL2 & ",J400106 = '" & SQL文字列値(f(22)) & "'"
-                        strSQL2 = strSQL2 & ",J400206 = '" & SQL文字列値(If(w事業番号109_21_03.Trim() <> "", w事業番号109_21_03.Substring(0, 2), "")) & "'"
-                        strSQL2 = strSQL2 & ",J400306 = '" & SQL文字列値(If(w事業番号109_21_03.Trim() <> "", w事業番号109_21_03.Substring(2, 2), "")) & "'"
-                        strSQL2 = strSQL2 & ",J400406 = '" & SQL文字列値(If(w事業番号109_21_03.Trim() <> "", w事業番号109_21_03.Substring(4, 2), "")) & "'"
+                        strSQL2 = strSQL2 & ",J400206 = '" & SQL文字列値(If(w事業番号109_21_03.Trim() <> "", Mid(w事業番号109_21_03, 1, 2), "")) & "'"
+                        strSQL2 = strSQL2 & ",J400306 = '" & SQL文字列値(If(w事業番号109_21_03.Trim() <> "", Mid(w事業番号109_21_03, 3, 2), "")) & "'"
+                        strSQL2 = strSQL2 & ",J400406 = '" & SQL文字列値(If(w事業番号109_21_03.Trim() <> "", Mid(w事業番号109_21_03, 5, 2), "")) & "'"
                         If w開始日.Trim() <> "" And w事業番号109_21_03.Trim() <> "" Then
                             strSQL2 = strSQL2 & ",J404006 = '" & SQL文字列値(Refer("附表事業名", "中名称",
                                                                        "NENDO='" & w年度 & "' AND " &
@@ -290,9 +290,9 @@ Partial Public Class FPDCLASSjH30
                         strSQL2 = strSQL2 & ",J404406 = " & Val(f(24)) / 100000
                         strSQL2 = strSQL2 & ",J404506 = " & Val(f(25))
                         strSQL2 = strSQL2 & ",J400107 = '" & SQL文字列値(f(26)) & "'"
-                        strSQL2 = strSQL2 & ",J400207 = '" & SQL文字列値(If(w事業番号109_21_04.Trim() <> "", w事業番号109_21_04.Substring(0, 2), "")) & "'"
-                        strSQL2 = strSQL2 & ",J400307 = '" & SQL文字列値(If(w事業番号109_21_04.Trim() <> "", w事業番号109_21_04.Substring(2, 2), "")) & "'"
-                        strSQL2 = strSQL2 & ",J400407 = '" & SQL文字列値(If(w事業番号109_21_04.Trim() <> "", w事業番号109_21_04.Substring(4, 2), "")) & "'"
+                        strSQL2 = strSQL2 & ",J400207 = '" & SQL文字列値(If(w事業番号109_21_04.Trim() <> "", Mid(w事業番号109_21_04, 1, 2), "")) & "'"
+                        strSQL2 = strSQL2 & ",J400307 = '" & SQL文字列値(If(w事業番号109_21_04.Trim() <> "", Mid(w事業番号109_21_04, 3, 2), "")) & "'"
+                        strSQL2 = strSQL2 & ",J400407 = '" & SQL文字列値(If(w事業番号109_21_04.Trim() <> "", Mid(w事業番号109_21_04, 5, 2), "")) & "'"
                         If w開始日.Trim() <> "" And w事業番号109_21_04.Trim() <> "" Then
                             strSQL2 = strSQL2 & ",J404007 = '" & SQL文字列値(Refer("附表事業名", "中名称",
                                                                        "NENDO='" & w年度 & "' AND " &
@@ -481,9 +481,9 @@ Partial Public Class FPDCLASSjH30
                             strSQL2 = strSQL2 & "," & Val(JISYFDW2(8, i4))
                             strSQL2 = strSQL2 & "," & Val(JISYFDW2(9, i4))
                             strSQL2 = strSQL2 & ", " & "'" & SQL文字列値(JISYFDW2(10, i4)) & "'"
-                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_01.Trim() <> "", w事業番号109_01.Substring(0, 2), "")) & "'"
-                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_01.Trim() <> "", w事業番号109_01.Substring(2, 2), "")) & "'"
-                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_01.Trim() <> "", w事業番号109_01.Substring(4, 2), "")) & "'"
+                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_01.Trim() <> "", Mid(w事業番号109_01, 1, 2), "")) & "'"
+                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_01.Trim() <> "", Mid(w事業番号109_01, 3, 2), "")) & "'"
+                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_01.Trim() <> "", Mid(w事業番号109_01, 5, 2), "")) & "'"
                             If w開始日.Trim() <> "" And w事業番号109_01.Trim() <> "" Then
                                 strSQL2 = strSQL2 & ", '" & SQL文字列値(Refer("附表事業名", "中名称",
                                                                        "NENDO='" & w年度 & "' AND " &
@@ -496,9 +496,9 @@ Partial Public Class FPDCLASSjH30
                             strSQL2 = strSQL2 & "," & Val(JISYFDW2(12, i4)) / 100000
                             strSQL2 = strSQL2 & "," & Val(JISYFDW2(13, i4))
                             strSQL2 = strSQL2 & ", " & "'" & SQL文字列値(JISYFDW2(14, i4)) & "'"
-                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_02.Trim() <> "", w事業番号109_02.Substring(0, 2), "")) & "'"
-                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_02.Trim() <> "", w事業番号109_02.Substring(2, 2), "")) & "'"
-                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_02.Trim() <> "", w事業番号109_02.Substring(4, 2), "")) & "'"
+                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_02.Trim() <> "", Mid(w事業番号109_02, 1, 2), "")) & "'"
+                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_02.Trim() <> "", Mid(w事業番号109_02, 3, 2), "")) & "'"
+                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_02.Trim() <> "", Mid(w事業番号109_02, 5, 2), "")) & "'"
                             If w開始日.Trim() <> "" And w事業番号109_02.Trim() <> "" Then
                                 strSQL2 = strSQL2 & ", '" & SQL文字列値(Refer("附表事業名", "中名称",
                                                                        "NENDO='" & w年度 & "' AND " &
@@ -511,9 +511,9 @@ Partial Public Class FPDCLASSjH30
                             strSQL2 = strSQL2 & "," & Val(JISYFDW2(16, i4)) / 100000
                             strSQL2 = strSQL2 & "," & Val(JISYFDW2(17, i4))
                             strSQL2 = strSQL2 & ", " & "'" & SQL文字列値(JISYFDW2(18, i4)) & "'"
-                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_03.Trim() <> "", w事業番号109_03.Substring(0, 2), "")) & "'"
-                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_03.Trim() <> "", w事業番号109_03.Substring(2, 2), "")) & "'"
-                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_03.Trim() <> "", w事業番号109_03.Substring(4, 2), "")) & "'"
+                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_03.Trim() <> "", Mid(w事業番号109_03, 1, 2), "")) & "'"
+                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_03.Trim() <> "", Mid(w事業番号109_03, 3, 2), "")) & "'"
+                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_03.Trim() <> "", Mid(w事業番号109_03, 5, 2), "")) & "'"
                             If w開始日.Trim() <> "" And w事業番号109_03.Trim() <> "" Then
                                 strSQL2 = strSQL2 & ", '" & SQL文字列値(Refer("附表事業名", "中名称",
                                                                        "NENDO='" & w年度 & "' AND " &
@@ -526,9 +526,9 @@ Partial Public Class FPDCLASSjH30
                             strSQL2 = strSQL2 & "," & Val(JISYFDW2(20, i4)) / 100000
                             strSQL2 = strSQL2 & "," & Val(JISYFDW2(21, i4))
                             strSQL2 = strSQL2 & ", " & "'" & SQL文字列値(JISYFDW2(22, i4)) & "'"
-                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_04.Trim() <> "", w事業番号109_04.Substring(0, 2), "")) & "'"
-                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_04.Trim() <> "", w事業番号109_04.Substring(2, 2), "")) & "'"
-                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_04.Trim() <> "", w事業番号109_04.Substring(4, 2), "")) & "'"
+                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_04.Trim() <> "", Mid(w事業番号109_04, 1, 2), "")) & "'"
+                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_04.Trim() <> "", Mid(w事業番号109_04, 3, 2), "")) & "'"
+                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_04.Trim() <> "", Mid(w事業番号109_04, 5, 2), "")) & "'"
                             If w開始日.Trim() <> "" And w事業番号109_04.Trim() <> "" Then
                                 strSQL2 = strSQL2 & ", '" & SQL文字列値(Refer("附表事業名", "中名称",
                                                                        "NENDO='" & w年度 & "' AND " &
@@ -541,9 +541,9 @@ Partial Public Class FPDCLASSjH30
                             strSQL2 = strSQL2 & "," & Val(JISYFDW2(24, i4)) / 100000
                             strSQL2 = strSQL2 & "," & Val(JISYFDW2(25, i4))
                             strSQL2 = strSQL2 & ", " & "'" & SQL文字列値(JISYFDW2(26, i4)) & "'"
-                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_05.Trim() <> "", w事業番号109_05.Substring(0, 2), "")) & "'"
-                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_05.Trim() <> "", w事業番号109_05.Substring(2, 2), "")) & "'"
-                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_05.Trim() <> "", w事業番号109_05.Substring(4, 2), "")) & "'"
+                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_05.Trim() <> "", Mid(w事業番号109_05, 1, 2), "")) & "'"
+                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_05.Trim() <> "", Mid(w事業番号109_05, 3, 2), "")) & "'"
+                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_05.Trim() <> "", Mid(w事業番号109_05, 5, 2), "")) & "'"
                             If w開始日.Trim() <> "" And w事業番号109_05.Trim() <> "" Then
                                 strSQL2 = strSQL2 & ", '" & SQL文字列値(Refer("附表事業名", "中名称",
                                                                        "NENDO='" & w年度 & "' AND " &
@@ -556,9 +556,9 @@ Partial Public Class FPDCLASSjH30
                             strSQL2 = strSQL2 & "," & Val(JISYFDW2(28, i4)) / 100000
                             strSQL2 = strSQL2 & "," & Val(JISYFDW2(29, i4))
                             strSQL2 = strSQL2 & ", " & "'" & SQL文字列値(JISYFDW2(30, i4)) & "'"
-                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_06.Trim() <> "", w事業番号109_06.Substring(0, 2), "")) & "'"
-                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_06.Trim() <> "", w事業番号109_06.Substring(2, 2), "")) & "'"
-                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_06.Trim() <> "", w事業番号109_06.Substring(4, 2), "")) & "'"
+                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_06.Trim() <> "", Mid(w事業番号109_06, 1, 2), "")) & "'"
+                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_06.Trim() <> "", Mid(w事業番号109_06, 3, 2), "")) & "'"
+                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_06.Trim() <> "", Mid(w事業番号109_06, 5, 2), "")) & "'"
                             If w開始日.Trim() <> "" And w事業番号109_06.Trim() <> "" Then
                                 strSQL2 = strSQL2 & ", '" & SQL文字列値(Refer("附表事業名", "中名称",
                                                                        "NENDO='" & w年度 & "' AND " &
@@ -571,9 +571,9 @@ Partial Public Class FPDCLASSjH30
                             strSQL2 = strSQL2 & "," & Val(JISYFDW2(32, i4)) / 100000
                             strSQL2 = strSQL2 & "," & Val(JISYFDW2(33, i4))
                             strSQL2 = strSQL2 & ", " & "'" & SQL文字列値(JISYFDW2(34, i4)) & "'"
-                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_07.Trim() <> "", w事業番号109_07.Substring(0, 2), "")) & "'"
-                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_07.Trim() <> "", w事業番号109_07.Substring(2, 2), "")) & "'"
-                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_07.Trim() <> "", w事業番号109_07.Substring(4, 2), "")) & "'"
+                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_07.Trim() <> "", Mid(w事業番号109_07, 1, 2), "")) & "'"
+                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_07.Trim() <> "", Mid(w事業番号109_07, 3, 2), "")) & "'"
+                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_07.Trim() <> "", Mid(w事業番号109_07, 5, 2), "")) & "'"
                             If w開始日.Trim() <> "" And w事業番号109_07.Trim() <> "" Then
                                 strSQL2 = strSQL2 & ", '" & SQL文字列値(Refer("附表事業名", "中名称",
                                                                        "NENDO='" & w年度 & "' AND " &
@@ -592,9 +592,9 @@ Partial Public Class FPDCLASSjH30
                             strSQL2 = strSQL2 & "," & Val(f(0))
                             strSQL2 = strSQL2 & "," & Val(f(1))
                             strSQL2 = strSQL2 & ", " & "'" & SQL文字列値(f(2)) & "'"
-                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_14_01.Trim() <> "", w事業番号109_14_01.Substring(0, 2), "")) & "'"
-                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_14_01.Trim() <> "", w事業番号109_14_01.Substring(2, 2), "")) & "'"
-                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_14_01.Trim() <> "", w事業番号109_14_01.Substring(4, 2), "")) & "'"
+                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_14_01.Trim() <> "", Mid(w事業番号109_14_01, 1, 2), "")) & "'"
+                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_14_01.Trim() <> "", Mid(w事業番号109_14_01, 3, 2), "")) & "'"
+                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_14_01.Trim() <> "", Mid(w事業番号109_14_01, 5, 2), "")) & "'"
                             If w開始日.Trim() <> "" And w事業番号109_14_01.Trim() <> "" Then
                                 strSQL2 = strSQL2 & ", '" & SQL文字列値(Refer("附表事業名", "中名称",
                                                                        "NENDO='" & w年度 & "' AND " &
@@ -607,9 +607,9 @@ Partial Public Class FPDCLASSjH30
                             strSQL2 = strSQL2 & "," & Val(f(4)) / 100000
                             strSQL2 = strSQL2 & "," & Val(f(5))
                             strSQL2 = strSQL2 & ", " & "'" & SQL文字列値(f(6)) & "'"
-                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_14_02.Trim() <> "", w事業番号109_14_02.Substring(0, 2), "")) & "'"
-                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_14_02.Trim() <> "", w事業番号109_14_02.Substring(2, 2), "")) & "'"
-                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_14_02.Trim() <> "", w事業番号109_14_02.Substring(4, 2), "")) & "'"
+                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_14_02.Trim() <> "", Mid(w事業番号109_14_02, 1, 2), "")) & "'"
+                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_14_02.Trim() <> "", Mid(w事業番号109_14_02, 3, 2), "")) & "'"
+                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_14_02.Trim() <> "", Mid(w事業番号109_14_02, 5, 2), "")) & "'"
                             If w開始日.Trim() <> "" And w事業番号109_14_02.Trim() <> "" Then
                                 strSQL2 = strSQL2 & ", '" & SQL文字列値(Refer("附表事業名", "中名称",
                                                                        "NENDO='" & w年度 & "' AND " &
@@ -622,9 +622,9 @@ Partial Public Class FPDCLASSjH30
                             strSQL2 = strSQL2 & "," & Val(f(8)) / 100000
                             strSQL2 = strSQL2 & "," & Val(f(9))
                             strSQL2 = strSQL2 & ", " & "'" & SQL文字列値(f(10)) & "'"
-                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_14_03.Trim() <> "", w事業番号109_14_03.Substring(0, 2), "")) & "'"
-                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_14_03.Trim() <> "", w事業番号109_14_03.Substring(2, 2), "")) & "'"
-                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_14_03.Trim() <> "", w事業番号109_14_03.Substring(4, 2), "")) & "'"
+                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_14_03.Trim() <> "", Mid(w事業番号109_14_03, 1, 2), "")) & "'"
+                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_14_03.Trim() <> "", Mid(w事業番号109_14_03, 3, 2), "")) & "'"
+                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_14_03.Trim() <> "", Mid(w事業番号109_14_03, 5, 2), "")) & "'"
                             If w開始日.Trim() <> "" And w事業番号109_14_03.Trim() <> "" Then
                                 strSQL2 = strSQL2 & ", '" & SQL文字列値(Refer("附表事業名", "中名称",
                                                                        "NENDO='" & w年度 & "' AND " &
@@ -637,9 +637,9 @@ Partial Public Class FPDCLASSjH30
                             strSQL2 = strSQL2 & "," & Val(f(12)) / 100000
                             strSQL2 = strSQL2 & "," & Val(f(13))
                             strSQL2 = strSQL2 & ", " & "'" & SQL文字列値(f(14)) & "'"
-                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_21_01.Trim() <> "", w事業番号109_21_01.Substring(0, 2), "")) & "'"
-                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_21_01.Trim() <> "", w事業番号109_21_01.Substring(2, 2), "")) & "'"
-                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_21_01.Trim() <> "", w事業番号109_21_01.Substring(4, 2), "")) & "'"
+                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_21_01.Trim() <> "", Mid(w事業番号109_21_01, 1, 2), "")) & "'"
+                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_21_01.Trim() <> "", Mid(w事業番号109_21_01, 3, 2), "")) & "'"
+                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_21_01.Trim() <> "", Mid(w事業番号109_21_01, 5, 2), "")) & "'"
                             If w開始日.Trim() <> "" And w事業番号109_21_01.Trim() <> "" Then
                                 strSQL2 = strSQL2 & ", '" & SQL文字列値(Refer("附表事業名", "中名称",
                                                                        "NENDO='" & w年度 & "' AND " &
@@ -652,9 +652,9 @@ Partial Public Class FPDCLASSjH30
                             strSQL2 = strSQL2 & "," & Val(f(16)) / 100000
                             strSQL2 = strSQL2 & "," & Val(f(17))
                             strSQL2 = strSQL2 & ", " & "'" & SQL文字列値(f(18)) & "'"
-                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_21_02.Trim() <> "", w事業番号109_21_02.Substring(0, 2), "")) & "'"
-                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_21_02.Trim() <> "", w事業番号109_21_02.Substring(2, 2), "")) & "'"
-                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_21_02.Trim() <> "", w事業番号109_21_02.Substring(4, 2), "")) & "'"
+                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_21_02.Trim() <> "", Mid(w事業番号109_21_02, 1, 2), "")) & "'"
+                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_21_02.Trim() <> "", Mid(w事業番号109_21_02, 3, 2), "")) & "'"
+                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_21_02.Trim() <> "", Mid(w事業番号109_21_02, 5, 2), "")) & "'"
                             If w開始日.Trim() <> "" And w事業番号109_21_02.Trim() <> "" Then
                                 strSQL2 = strSQL2 & ", '" & SQL文字列値(Refer("附表事業名", "中名称",
                                                                        "NENDO='" & w年度 & "' AND " &
@@ -667,9 +667,9 @@ Partial Public Class FPDCLASSjH30
                             strSQL2 = strSQL2 & "," & Val(f(20)) / 100000
                             strSQL2 = strSQL2 & "," & Val(f(21))
                             strSQL2 = strSQL2 & ", " & "'" & SQL文字列値(f(22)) & "'"
-                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_21_03.Trim() <> "", w事業番号109_21_03.Substring(0, 2), "")) & "'"
-                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_21_03.Trim() <> "", w事業番号109_21_03.Substring(2, 2), "")) & "'"
-                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_21_03.Trim() <> "", w事業番号109_21_03.Substring(4, 2), "")) & "'"
+                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_21_03.Trim() <> "", Mid(w事業番号109_21_03, 1, 2), "")) & "'"
+                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_21_03.Trim() <> "", Mid(w事業番号109_21_03, 3, 2), "")) & "'"
+                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_21_03.Trim() <> "", Mid(w事業番号109_21_03, 5, 2), "")) & "'"
                             If w開始日.Trim() <> "" And w事業番号109_21_03.Trim() <> "" Then
                                 strSQL2 = strSQL2 & ", '" & SQL文字列値(Refer("附表事業名", "中名称",
                                                                        "NENDO='" & w年度 & "' AND " &
@@ -682,9 +682,9 @@ Partial Public Class FPDCLASSjH30
                             strSQL2 = strSQL2 & "," & Val(f(24)) / 100000
                             strSQL2 = strSQL2 & "," & Val(f(25))
                             strSQL2 = strSQL2 & ", " & "'" & SQL文字列値(f(26)) & "'"
-                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_21_04.Trim() <> "", w事業番号109_21_04.Substring(0, 2), "")) & "'"
-                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_21_04.Trim() <> "", w事業番号109_21_04.Substring(2, 2), "")) & "'"
-                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_21_04.Trim() <> "", w事業番号109_21_04.Substring(4, 2), "")) & "'"
+                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_21_04.Trim() <> "", Mid(w事業番号109_21_04, 1, 2), "")) & "'"
+                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_21_04.Trim() <> "", Mid(w事業番号109_21_04, 3, 2), "")) & "'"
+                            strSQL2 = strSQL2 & ",'" & SQL文字列値(If(w事業番号109_21_04.Trim() <> "", Mid(w事業番号109_21_04, 5, 2), "")) & "'"
                             If w開始日.Trim() <> "" And w事業番号109_21_04.Trim() <> "" Then
                                 strSQL2 = strSQL2 & ", '" & SQL文字列値(Refer("附表事業名", "中名称",
                                                                        "NENDO='" & w年度 & "' AND " &

@@ -70,9 +70,9 @@ Partial Public Class FPDCLASSjH30
                     strSQL = strSQL & ",CHKKEY = '" & SqlText(strCHKKEY) & "'"
 
                     strSQL = strSQL & ",J200101 = '" & SqlText(JISYFDW2(8, ix)) & "'"
-                    strSQL = strSQL & ",J200201 = '" & SqlText(If(strJ200101.Trim <> "", strJ200101.Substring(0, 2), "")) & "'"
-                    strSQL = strSQL & ",J200301 = '" & SqlText(If(strJ200101.Trim <> "", strJ200101.Substring(2, 2), "")) & "'"
-                    strSQL = strSQL & ",J200401 = '" & SqlText(If(strJ200101.Trim <> "", strJ200101.Substring(4, 2), "")) & "'"
+                    strSQL = strSQL & ",J200201 = '" & SqlText(If(strJ200101.Trim <> "", Mid(strJ200101, 1, 2), "")) & "'"
+                    strSQL = strSQL & ",J200301 = '" & SqlText(If(strJ200101.Trim <> "", Mid(strJ200101, 3, 2), "")) & "'"
+                    strSQL = strSQL & ",J200401 = '" & SqlText(If(strJ200101.Trim <> "", Mid(strJ200101, 5, 2), "")) & "'"
 
                     If strNENDO_wrk.Trim <> "" And strJ200101.Trim <> "" Then
                         strSQL = strSQL & ",J204001 = '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & strNENDO & "' AND 区分=2 AND CD='" & SqlText(strJ200101.Trim) & "'")) & "'"
@@ -85,9 +85,9 @@ Partial Public Class FPDCLASSjH30
                     strSQL = strSQL & ",J204501 = " & Val(JISYFDW2(11, ix))
 
                     strSQL = strSQL & ",J200102 = '" & SqlText(JISYFDW2(12, ix)) & "'"
-                    strSQL = strSQL & ",J200202 = '" & SqlText(If(strJ200102.Trim <> "", strJ200102.Substring(0, 2), "")) & "'"
-                    strSQL = strSQL & ",J200302 = '" & SqlText(If(strJ200102.Trim <> "", strJ200102.Substring(2, 2), "")) & "'"
-                    strSQL = strSQL & ",J200402 = '" & SqlText(If(strJ200102.Trim <> "", strJ200102.Substring(4, 2), "")) & "'"
+                    strSQL = strSQL & ",J200202 = '" & SqlText(If(strJ200102.Trim <> "", Mid(strJ200102, 1, 2), "")) & "'"
+                    strSQL = strSQL & ",J200302 = '" & SqlText(If(strJ200102.Trim <> "", Mid(strJ200102, 3, 2), "")) & "'"
+                    strSQL = strSQL & ",J200402 = '" & SqlText(If(strJ200102.Trim <> "", Mid(strJ200102, 5, 2), "")) & "'"
 
                     If strNENDO_wrk.Trim <> "" And strJ200102.Trim <> "" Then
                         strSQL = strSQL & ",J204002 = '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & strNENDO & "' AND 区分=2 AND CD='" & SqlText(strJ200102.Trim) & "'")) & "'"
@@ -100,9 +100,9 @@ Partial Public Class FPDCLASSjH30
                     strSQL = strSQL & ",J204502 = " & Val(JISYFDW2(15, ix))
 
                     strSQL = strSQL & ",J200103 = '" & SqlText(JISYFDW2(16, ix)) & "'"
-                    strSQL = strSQL & ",J200203 = '" & SqlText(If(strJ200103.Trim <> "", strJ200103.Substring(0, 2), "")) & "'"
-                    strSQL = strSQL & ",J200303 = '" & SqlText(If(strJ200103.Trim <> "", strJ200103.Substring(2, 2), "")) & "'"
-                    strSQL = strSQL & ",J200403 = '" & SqlText(If(strJ200103.Trim <> "", strJ200103.Substring(4, 2), "")) & "'"
+                    strSQL = strSQL & ",J200203 = '" & SqlText(If(strJ200103.Trim <> "", Mid(strJ200103, 1, 2), "")) & "'"
+                    strSQL = strSQL & ",J200303 = '" & SqlText(If(strJ200103.Trim <> "", Mid(strJ200103, 3, 2), "")) & "'"
+                    strSQL = strSQL & ",J200403 = '" & SqlText(If(strJ200103.Trim <> "", Mid(strJ200103, 5, 2), "")) & "'"
 
                     If strNENDO_wrk.Trim <> "" And strJ200103.Trim <> "" Then
                         strSQL = strSQL & ",J204003 = '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & strNENDO & "' AND 区分=2 AND CD='" & SqlText(strJ200103.Trim) & "'")) & "'"
@@ -115,9 +115,9 @@ Partial Public Class FPDCLASSjH30
                     strSQL = strSQL & ",J204503 = " & Val(JISYFDW2(19, ix))
 
                     strSQL = strSQL & ",J200104 = '" & SqlText(JISYFDW2(20, ix)) & "'"
-                    strSQL = strSQL & ",J200204 = '" & SqlText(If(strJ200104.Trim <> "", strJ200104.Substring(0, 2), "")) & "'"
-                    strSQL = strSQL & ",J200304 = '" & SqlText(If(strJ200104.Trim <> "", strJ200104.Substring(2, 2), "")) & "'"
-                    strSQL = strSQL & ",J200404 = '" & SqlText(If(strJ200104.Trim <> "", strJ200104.Substring(4, 2), "")) & "'"
+                    strSQL = strSQL & ",J200204 = '" & SqlText(If(strJ200104.Trim <> "", Mid(strJ200104, 1, 2), "")) & "'"
+                    strSQL = strSQL & ",J200304 = '" & SqlText(If(strJ200104.Trim <> "", Mid(strJ200104, 3, 2), "")) & "'"
+                    strSQL = strSQL & ",J200404 = '" & SqlText(If(strJ200104.Trim <> "", Mid(strJ200104, 5, 2), "")) & "'"
 
                     If strNENDO_wrk.Trim <> "" And strJ200104.Trim <> "" Then
                         strSQL = strSQL & ",J204004 = '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & strNENDO & "' AND 区分=2 AND CD='" & SqlText(strJ200104.Trim) & "'")) & "'"
@@ -130,9 +130,9 @@ Partial Public Class FPDCLASSjH30
                     strSQL = strSQL & ",J204504 = " & Val(JISYFDW2(23, ix))
 
                     strSQL = strSQL & ",J200105 = '" & SqlText(JISYFDW2(24, ix)) & "'"
-                    strSQL = strSQL & ",J200205 = '" & SqlText(If(strJ200105.Trim <> "", strJ200105.Substring(0, 2), "")) & "'"
-                    strSQL = strSQL & ",J200305 = '" & SqlText(If(strJ200105.Trim <> "", strJ200105.Substring(2, 2), "")) & "'"
-                    strSQL = strSQL & ",J200405 = '" & SqlText(If(strJ200105.Trim <> "", strJ200105.Substring(4, 2), "")) & "'"
+                    strSQL = strSQL & ",J200205 = '" & SqlText(If(strJ200105.Trim <> "", Mid(strJ200105, 1, 2), "")) & "'"
+                    strSQL = strSQL & ",J200305 = '" & SqlText(If(strJ200105.Trim <> "", Mid(strJ200105, 3, 2), "")) & "'"
+                    strSQL = strSQL & ",J200405 = '" & SqlText(If(strJ200105.Trim <> "", Mid(strJ200105, 5, 2), "")) & "'"
 
                     If strNENDO_wrk.Trim <> "" And strJ200105.Trim <> "" Then
                         strSQL = strSQL & ",J204005 = '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & strNENDO & "' AND 区分=2 AND CD='" & SqlText(strJ200105.Trim) & "'")) & "'"
@@ -145,9 +145,9 @@ Partial Public Class FPDCLASSjH30
                     strSQL = strSQL & ",J204505 = " & Val(JISYFDW2(27, ix))
 
                     strSQL = strSQL & ",J200106 = '" & SqlText(JISYFDW2(28, ix)) & "'"
-                    strSQL = strSQL & ",J200206 = '" & SqlText(If(strJ200106.Trim <> "", strJ200106.Substring(0, 2), "")) & "'"
-                    strSQL = strSQL & ",J200306 = '" & SqlText(If(strJ200106.Trim <> "", strJ200106.Substring(2, 2), "")) & "'"
-                    strSQL = strSQL & ",J200406 = '" & SqlText(If(strJ200106.Trim <> "", strJ200106.Substring(4, 2), "")) & "'"
+                    strSQL = strSQL & ",J200206 = '" & SqlText(If(strJ200106.Trim <> "", Mid(strJ200106, 1, 2), "")) & "'"
+                    strSQL = strSQL & ",J200306 = '" & SqlText(If(strJ200106.Trim <> "", Mid(strJ200106, 3, 2), "")) & "'"
+                    strSQL = strSQL & ",J200406 = '" & SqlText(If(strJ200106.Trim <> "", Mid(strJ200106, 5, 2), "")) & "'"
 
                     If strNENDO_wrk.Trim <> "" And strJ200106.Trim <> "" Then
                         strSQL = strSQL & ",J204006 = '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & strNENDO & "' AND 区分=2 AND CD='" & SqlText(strJ200106.Trim) & "'")) & "'"
@@ -160,9 +160,9 @@ Partial Public Class FPDCLASSjH30
                     strSQL = strSQL & ",J204506 = " & Val(JISYFDW2(31, ix))
 
                     strSQL = strSQL & ",J200107 = '" & SqlText(JISYFDW2(32, ix)) & "'"
-                    strSQL = strSQL & ",J200207 = '" & SqlText(If(strJ200107.Trim <> "", strJ200107.Substring(0, 2), "")) & "'"
-                    strSQL = strSQL & ",J200307 = '" & SqlText(If(strJ200107.Trim <> "", strJ200107.Substring(2, 2), "")) & "'"
-                    strSQL = strSQL & ",J200407 = '" & SqlText(If(strJ200107.Trim <> "", strJ200107.Substring(4, 2), "")) & "'"
+                    strSQL = strSQL & ",J200207 = '" & SqlText(If(strJ200107.Trim <> "", Mid(strJ200107, 1, 2), "")) & "'"
+                    strSQL = strSQL & ",J200307 = '" & SqlText(If(strJ200107.Trim <> "", Mid(strJ200107, 3, 2), "")) & "'"
+                    strSQL = strSQL & ",J200407 = '" & SqlText(If(strJ200107.Trim <> "", Mid(strJ200107, 5, 2), "")) & "'"
 
                     If strNENDO_wrk.Trim <> "" And strJ200107.Trim <> "" Then
                         strSQL = strSQL & ",J204007 = '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & strNENDO & "' AND 区分=2 AND CD='" & SqlText(strJ200107.Trim) & "'")) & "'"
@@ -175,9 +175,9 @@ Partial Public Class FPDCLASSjH30
                     strSQL = strSQL & ",J204507 = " & Val(JISYFDW2(35, ix))
 
                     strSQL = strSQL & ",J200108 = '" & SqlText(JISYFDW2(36, ix)) & "'"
-                    strSQL = strSQL & ",J200208 = '" & SqlText(If(strJ200108.Trim <> "", strJ200108.Substring(0, 2), "")) & "'"
-                    strSQL = strSQL & ",J200308 = '" & SqlText(If(strJ200108.Trim <> "", strJ200108.Substring(2, 2), "")) & "'"
-                    strSQL = strSQL & ",J200408 = '" & SqlText(If(strJ200108.Trim <> "", strJ200108.Substring(4, 2), "")) & "'"
+                    strSQL = strSQL & ",J200208 = '" & SqlText(If(strJ200108.Trim <> "", Mid(strJ200108, 1, 2), "")) & "'"
+                    strSQL = strSQL & ",J200308 = '" & SqlText(If(strJ200108.Trim <> "", Mid(strJ200108, 3, 2), "")) & "'"
+                    strSQL = strSQL & ",J200408 = '" & SqlText(If(strJ200108.Trim <> "", Mid(strJ200108, 5, 2), "")) & "'"
 
                     If strNENDO_wrk.Trim <> "" And strJ200108.Trim <> "" Then
                         strSQL = strSQL & ",J204008 = '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & strNENDO & "' AND 区分=2 AND CD='" & SqlText(strJ200108.Trim) & "'")) & "'"
@@ -190,9 +190,9 @@ Partial Public Class FPDCLASSjH30
                     strSQL = strSQL & ",J204508 = " & Val(JISYFDW2(39, ix))
 
                     strSQL = strSQL & ",J200109 = '" & SqlText(JISYFDW2(40, ix)) & "'"
-                    strSQL = strSQL & ",J200209 = '" & SqlText(If(strJ200109.Trim <> "", strJ200109.Substring(0, 2), "")) & "'"
-                    strSQL = strSQL & ",J200309 = '" & SqlText(If(strJ200109.Trim <> "", strJ200109.Substring(2, 2), "")) & "'"
-                    strSQL = strSQL & ",J200409 = '" & SqlText(If(strJ200109.Trim <> "", strJ200109.Substring(4, 2), "")) & "'"
+                    strSQL = strSQL & ",J200209 = '" & SqlText(If(strJ200109.Trim <> "", Mid(strJ200109, 1, 2), "")) & "'"
+                    strSQL = strSQL & ",J200309 = '" & SqlText(If(strJ200109.Trim <> "", Mid(strJ200109, 3, 2), "")) & "'"
+                    strSQL = strSQL & ",J200409 = '" & SqlText(If(strJ200109.Trim <> "", Mid(strJ200109, 5, 2), "")) & "'"
 
                     If strNENDO_wrk.Trim <> "" And strJ200109.Trim <> "" Then
                         strSQL = strSQL & ",J204009 = '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & strNENDO & "' AND 区分=2 AND CD='" & SqlText(strJ200109.Trim) & "'")) & "'"
@@ -317,9 +317,9 @@ Partial Public Class FPDCLASSjH30
 
                         strSQL = strSQL & ", '" & SqlText(JISYFDW2(8, ix)) & "'"
 
-                        strSQL = strSQL & ",'" & SqlText(If(strJ200101.Trim <> "", strJ200101.Substring(0, 2), "")) & "'"
-                        strSQL = strSQL & ",'" & SqlText(If(strJ200101.Trim <> "", strJ200101.Substring(2, 2), "")) & "'"
-                        strSQL = strSQL & ",'" & SqlText(If(strJ200101.Trim <> "", strJ200101.Substring(4, 2), "")) & "'"
+                        strSQL = strSQL & ",'" & SqlText(If(strJ200101.Trim <> "", Mid(strJ200101, 1, 2), "")) & "'"
+                        strSQL = strSQL & ",'" & SqlText(If(strJ200101.Trim <> "", Mid(strJ200101, 3, 2), "")) & "'"
+                        strSQL = strSQL & ",'" & SqlText(If(strJ200101.Trim <> "", Mid(strJ200101, 5, 2), "")) & "'"
 
                         If strNENDO_wrk.Trim <> "" And strJ200101.Trim <> "" Then
                             strSQL = strSQL & ", '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & strNENDO & "' AND 区分=2 AND CD='" & SqlText(strJ200101.Trim) & "'")) & "'"
@@ -332,9 +332,9 @@ Partial Public Class FPDCLASSjH30
                         strSQL = strSQL & "," & Val(JISYFDW2(11, ix))
 
                         strSQL = strSQL & ", '" & SqlText(JISYFDW2(12, ix)) & "'"
-                        strSQL = strSQL & ",'" & SqlText(If(strJ200102.Trim <> "", strJ200102.Substring(0, 2), "")) & "'"
-                        strSQL = strSQL & ",'" & SqlText(If(strJ200102.Trim <> "", strJ200102.Substring(2, 2), "")) & "'"
-                        strSQL = strSQL & ",'" & SqlText(If(strJ200102.Trim <> "", strJ200102.Substring(4, 2), "")) & "'"
+                        strSQL = strSQL & ",'" & SqlText(If(strJ200102.Trim <> "", Mid(strJ200102, 1, 2), "")) & "'"
+                        strSQL = strSQL & ",'" & SqlText(If(strJ200102.Trim <> "", Mid(strJ200102, 3, 2), "")) & "'"
+                        strSQL = strSQL & ",'" & SqlText(If(strJ200102.Trim <> "", Mid(strJ200102, 5, 2), "")) & "'"
 
                         If strNENDO_wrk.Trim <> "" And strJ200102.Trim <> "" Then
                             strSQL = strSQL & ", '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & strNENDO & "' AND 区分=2 AND CD='" & SqlText(strJ200102.Trim) & "'")) & "'"
@@ -347,9 +347,9 @@ Partial Public Class FPDCLASSjH30
                         strSQL = strSQL & "," & Val(JISYFDW2(15, ix))
 
                         strSQL = strSQL & ", '" & SqlText(JISYFDW2(16, ix)) & "'"
-                        strSQL = strSQL & ",'" & SqlText(If(strJ200103.Trim <> "", strJ200103.Substring(0, 2), "")) & "'"
-                        strSQL = strSQL & ",'" & SqlText(If(strJ200103.Trim <> "", strJ200103.Substring(2, 2), "")) & "'"
-                        strSQL = strSQL & ",'" & SqlText(If(strJ200103.Trim <> "", strJ200103.Substring(4, 2), "")) & "'"
+                        strSQL = strSQL & ",'" & SqlText(If(strJ200103.Trim <> "", Mid(strJ200103, 1, 2), "")) & "'"
+                        strSQL = strSQL & ",'" & SqlText(If(strJ200103.Trim <> "", Mid(strJ200103, 3, 2), "")) & "'"
+                        strSQL = strSQL & ",'" & SqlText(If(strJ200103.Trim <> "", Mid(strJ200103, 5, 2), "")) & "'"
 
                         If strNENDO_wrk.Trim <> "" And strJ200103.Trim <> "" Then
                             strSQL = strSQL & ", '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & strNENDO & "' AND 区分=2 AND CD='" & SqlText(strJ200103.Trim) & "'")) & "'"
@@ -362,9 +362,9 @@ Partial Public Class FPDCLASSjH30
                         strSQL = strSQL & "," & Val(JISYFDW2(19, ix))
 
                         strSQL = strSQL & ", '" & SqlText(JISYFDW2(20, ix)) & "'"
-                        strSQL = strSQL & ",'" & SqlText(If(strJ200104.Trim <> "", strJ200104.Substring(0, 2), "")) & "'"
-                        strSQL = strSQL & ",'" & SqlText(If(strJ200104.Trim <> "", strJ200104.Substring(2, 2), "")) & "'"
-                        strSQL = strSQL & ",'" & SqlText(If(strJ200104.Trim <> "", strJ200104.Substring(4, 2), "")) & "'"
+                        strSQL = strSQL & ",'" & SqlText(If(strJ200104.Trim <> "", Mid(strJ200104, 1, 2), "")) & "'"
+                        strSQL = strSQL & ",'" & SqlText(If(strJ200104.Trim <> "", Mid(strJ200104, 3, 2), "")) & "'"
+                        strSQL = strSQL & ",'" & SqlText(If(strJ200104.Trim <> "", Mid(strJ200104, 5, 2), "")) & "'"
 
                         If strNENDO_wrk.Trim <> "" And strJ200104.Trim <> "" Then
                             strSQL = strSQL & ", '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & strNENDO & "' AND 区分=2 AND CD='" & SqlText(strJ200104.Trim) & "'")) & "'"
@@ -377,9 +377,9 @@ Partial Public Class FPDCLASSjH30
                         strSQL = strSQL & "," & Val(JISYFDW2(23, ix))
 
                         strSQL = strSQL & ", '" & SqlText(JISYFDW2(24, ix)) & "'"
-                        strSQL = strSQL & ",'" & SqlText(If(strJ200105.Trim <> "", strJ200105.Substring(0, 2), "")) & "'"
-                        strSQL = strSQL & ",'" & SqlText(If(strJ200105.Trim <> "", strJ200105.Substring(2, 2), "")) & "'"
-                        strSQL = strSQL & ",'" & SqlText(If(strJ200105.Trim <> "", strJ200105.Substring(4, 2), "")) & "'"
+                        strSQL = strSQL & ",'" & SqlText(If(strJ200105.Trim <> "", Mid(strJ200105, 1, 2), "")) & "'"
+                        strSQL = strSQL & ",'" & SqlText(If(strJ200105.Trim <> "", Mid(strJ200105, 3, 2), "")) & "'"
+                        strSQL = strSQL & ",'" & SqlText(If(strJ200105.Trim <> "", Mid(strJ200105, 5, 2), "")) & "'"
 
                         If strNENDO_wrk.Trim <> "" And strJ200105.Trim <> "" Then
                             strSQL = strSQL & ", '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & strNENDO & "' AND 区分=2 AND CD='" & SqlText(strJ200105.Trim) & "'")) & "'"
@@ -392,9 +392,9 @@ Partial Public Class FPDCLASSjH30
                         strSQL = strSQL & "," & Val(JISYFDW2(27, ix))
 
                         strSQL = strSQL & ", '" & SqlText(JISYFDW2(28, ix)) & "'"
-                        strSQL = strSQL & ",'" & SqlText(If(strJ200106.Trim <> "", strJ200106.Substring(0, 2), "")) & "'"
-                        strSQL = strSQL & ",'" & SqlText(If(strJ200106.Trim <> "", strJ200106.Substring(2, 2), "")) & "'"
-                        strSQL = strSQL & ",'" & SqlText(If(strJ200106.Trim <> "", strJ200106.Substring(4, 2), "")) & "'"
+                        strSQL = strSQL & ",'" & SqlText(If(strJ200106.Trim <> "", Mid(strJ200106, 1, 2), "")) & "'"
+                        strSQL = strSQL & ",'" & SqlText(If(strJ200106.Trim <> "", Mid(strJ200106, 3, 2), "")) & "'"
+                        strSQL = strSQL & ",'" & SqlText(If(strJ200106.Trim <> "", Mid(strJ200106, 5, 2), "")) & "'"
 
                         If strNENDO_wrk.Trim <> "" And strJ200106.Trim <> "" Then
                             strSQL = strSQL & ", '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & strNENDO & "' AND 区分=2 AND CD='" & SqlText(strJ200106.Trim) & "'")) & "'"
@@ -407,9 +407,9 @@ Partial Public Class FPDCLASSjH30
                         strSQL = strSQL & "," & Val(JISYFDW2(31, ix))
 
                         strSQL = strSQL & ", '" & SqlText(JISYFDW2(32, ix)) & "'"
-                        strSQL = strSQL & ",'" & SqlText(If(strJ200107.Trim <> "", strJ200107.Substring(0, 2), "")) & "'"
-                        strSQL = strSQL & ",'" & SqlText(If(strJ200107.Trim <> "", strJ200107.Substring(2, 2), "")) & "'"
-                        strSQL = strSQL & ",'" & SqlText(If(strJ200107.Trim <> "", strJ200107.Substring(4, 2), "")) & "'"
+                        strSQL = strSQL & ",'" & SqlText(If(strJ200107.Trim <> "", Mid(strJ200107, 1, 2), "")) & "'"
+                        strSQL = strSQL & ",'" & SqlText(If(strJ200107.Trim <> "", Mid(strJ200107, 3, 2), "")) & "'"
+                        strSQL = strSQL & ",'" & SqlText(If(strJ200107.Trim <> "", Mid(strJ200107, 5, 2), "")) & "'"
 
                         If strNENDO_wrk.Trim <> "" And strJ200107.Trim <> "" Then
                             strSQL = strSQL & ", '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & strNENDO & "' AND 区分=2 AND CD='" & SqlText(strJ200107.Trim) & "'")) & "'"
@@ -422,9 +422,9 @@ Partial Public Class FPDCLASSjH30
                         strSQL = strSQL & "," & Val(JISYFDW2(35, ix))
 
                         strSQL = strSQL & ", '" & SqlText(JISYFDW2(36, ix)) & "'"
-                        strSQL = strSQL & ",'" & SqlText(If(strJ200108.Trim <> "", strJ200108.Substring(0, 2), "")) & "'"
-                        strSQL = strSQL & ",'" & SqlText(If(strJ200108.Trim <> "", strJ200108.Substring(2, 2), "")) & "'"
-                        strSQL = strSQL & ",'" & SqlText(If(strJ200108.Trim <> "", strJ200108.Substring(4, 2), "")) & "'"
+                        strSQL = strSQL & ",'" & SqlText(If(strJ200108.Trim <> "", Mid(strJ200108, 1, 2), "")) & "'"
+                        strSQL = strSQL & ",'" & SqlText(If(strJ200108.Trim <> "", Mid(strJ200108, 3, 2), "")) & "'"
+                        strSQL = strSQL & ",'" & SqlText(If(strJ200108.Trim <> "", Mid(strJ200108, 5, 2), "")) & "'"
 
                         If strNENDO_wrk.Trim <> "" And strJ200108.Trim <> "" Then
                             strSQL = strSQL & ", '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & strNENDO & "' AND 区分=2 AND CD='" & SqlText(strJ200108.Trim) & "'")) & "'"
@@ -437,9 +437,9 @@ Partial Public Class FPDCLASSjH30
                         strSQL = strSQL & "," & Val(JISYFDW2(39, ix))
 
                         strSQL = strSQL & ", '" & SqlText(JISYFDW2(40, ix)) & "'"
-                        strSQL = strSQL & ",'" & SqlText(If(strJ200109.Trim <> "", strJ200109.Substring(0, 2), "")) & "'"
-                        strSQL = strSQL & ",'" & SqlText(If(strJ200109.Trim <> "", strJ200109.Substring(2, 2), "")) & "'"
-                        strSQL = strSQL & ",'" & SqlText(If(strJ200109.Trim <> "", strJ200109.Substring(4, 2), "")) & "'"
+                        strSQL = strSQL & ",'" & SqlText(If(strJ200109.Trim <> "", Mid(strJ200109, 1, 2), "")) & "'"
+                        strSQL = strSQL & ",'" & SqlText(If(strJ200109.Trim <> "", Mid(strJ200109, 3, 2), "")) & "'"
+                        strSQL = strSQL & ",'" & SqlText(If(strJ200109.Trim <> "", Mid(strJ200109, 5, 2), "")) & "'"
 
                         If strNENDO_wrk.Trim <> "" And strJ200109.Trim <> "" Then
                             strSQL = strSQL & ", '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & strNENDO & "' AND 区分=2 AND CD='" & SqlText(strJ200109.Trim) & "'")) & "'"

@@ -54,9 +54,9 @@ Partial Public Class FPDCLASSjH30
                         sql += ",J3021 = " & Val(JISYFDW2(8, r))
                         sql += ",J3031 = " & Val(JISYFDW2(9, r))
                         sql += ",J300101 = '" & QuoteSqlText(JISYFDW2(10, r)) & "'"
-                        sql += ",J300201 = '" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数１.Trim <> "", g介護給付費算定に係る体制等状況一覧表_事業所数１.Substring(0, 2), "")) & "'"
-                        sql += ",J300301 = '" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数１.Trim <> "", g介護給付費算定に係る体制等状況一覧表_事業所数１.Substring(2, 2), "")) & "'"
-                        sql += ",J300401 = '" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数１.Trim <> "", g介護給付費算定に係る体制等状況一覧表_事業所数１.Substring(4, 2), "")) & "'"
+                        sql += ",J300201 = '" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数１.Trim <> "", Mid(g介護給付費算定に係る体制等状況一覧表_事業所数１, 1, 2), "")) & "'"
+                        sql += ",J300301 = '" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数１.Trim <> "", Mid(g介護給付費算定に係る体制等状況一覧表_事業所数１, 3, 2), "")) & "'"
+                        sql += ",J300401 = '" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数１.Trim <> "", Mid(g介護給付費算定に係る体制等状況一覧表_事業所数１, 5, 2), "")) & "'"
 
                         If str1.Trim <> "" And g介護給付費算定に係る体制等状況一覧表_事業所数１.Trim <> "" Then
                             sql += ",J304001 = '" & QuoteSqlText(Refer("附表事業名", "中名称", "NENDO='" & str2 & "' AND 区分=2 AND CD='" & QuoteSqlText(g介護給付費算定に係る体制等状況一覧表_事業所数１.Trim) & "'")) & "'"
@@ -68,9 +68,9 @@ Partial Public Class FPDCLASSjH30
                         sql += ",J304401 = " & Val(JISYFDW2(12, r)) / 100000
                         sql += ",J304501 = " & Val(JISYFDW2(13, r))
                         sql += ",J300102 = '" & QuoteSqlText(JISYFDW2(14, r)) & "'"
-                        sql += ",J300202 = '" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数２.Trim <> "", g介護給付費算定に係る体制等状況一覧表_事業所数２.Substring(0, 2), "")) & "'"
-                        sql += ",J300302 = '" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数２.Trim <> "", g介護給付費算定に係る体制等状況一覧表_事業所数２.Substring(2, 2), "")) & "'"
-                        sql += ",J300402 = '" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数２.Trim <> "", g介護給付費算定に係る体制等状況一覧表_事業所数２.Substring(4, 2), "")) & "'"
+                        sql += ",J300202 = '" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数２.Trim <> "", Mid(g介護給付費算定に係る体制等状況一覧表_事業所数２, 1, 2), "")) & "'"
+                        sql += ",J300302 = '" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数２.Trim <> "", Mid(g介護給付費算定に係る体制等状況一覧表_事業所数２, 3, 2), "")) & "'"
+                        sql += ",J300402 = '" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数２.Trim <> "", Mid(g介護給付費算定に係る体制等状況一覧表_事業所数２, 5, 2), "")) & "'"
                         If str1.Trim <> "" And g介護給付費算定に係る体制等状況一覧表_事業所数２.Trim <> "" Then
                             sql += ",J304002 = '" & QuoteSqlText(Refer("附表事業名", "中名称", "NENDO='" & str2 & "' AND 区分=2 AND CD='" & QuoteSqlText(g介護給付費算定に係る体制等状況一覧表_事業所数２.Trim) & "'")) & "'"
                         Else
@@ -80,9 +80,9 @@ Partial Public Class FPDCLASSjH30
                         sql += ",J304402 = " & Val(JISYFDW2(16, r)) / 100000
                         sql += ",J304502 = " & Val(JISYFDW2(17, r))
                         sql += ",J300103 = '" & QuoteSqlText(JISYFDW2(18, r)) & "'"
-                        sql += ",J300203 = '" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数３.Trim <> "", g介護給付費算定に係る体制等状況一覧表_事業所数３.Substring(0, 2), "")) & "'"
-                        sql += ",J300303 = '" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数３.Trim <> "", g介護給付費算定に係る体制等状況一覧表_事業所数３.Substring(2, 2), "")) & "'"
-                        sql += ",J300403 = '" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数３.Trim <> "", g介護給付費算定に係る体制等状況一覧表_事業所数３.Substring(4, 2), "")) & "'"
+                        sql += ",J300203 = '" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数３.Trim <> "", Mid(g介護給付費算定に係る体制等状況一覧表_事業所数３, 1, 2), "")) & "'"
+                        sql += ",J300303 = '" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数３.Trim <> "", Mid(g介護給付費算定に係る体制等状況一覧表_事業所数３, 3, 2), "")) & "'"
+                        sql += ",J300403 = '" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数３.Trim <> "", Mid(g介護給付費算定に係る体制等状況一覧表_事業所数３, 5, 2), "")) & "'"
                         If str1.Trim <> "" And g介護給付費算定に係る体制等状況一覧表_事業所数３.Trim <> "" Then
                             sql += ",J304003 = '" & QuoteSqlText(Refer("附表事業名", "中名称", "NENDO='" & str2 & "' AND 区分=2 AND CD='" & QuoteSqlText(g介護給付費算定に係る体制等状況一覧表_事業所数３.Trim) & "'")) & "'"
                         Else
@@ -92,9 +92,9 @@ Partial Public Class FPDCLASSjH30
                         sql += ",J304403 = " & Val(JISYFDW2(20, r)) / 100000
                         sql += ",J304503 = " & Val(JISYFDW2(21, r))
                         sql += ",J300104 = '" & QuoteSqlText(JISYFDW2(22, r)) & "'"
-                        sql += ",J300204 = '" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数４.Trim <> "", g介護給付費算定に係る体制等状況一覧表_事業所数４.Substring(0, 2), "")) & "'"
-                        sql += ",J300304 = '" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数４.Trim <> "", g介護給付費算定に係る体制等状況一覧表_事業所数４.Substring(2, 2), "")) & "'"
-                        sql += ",J300404 = '" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数４.Trim <> "", g介護給付費算定に係る体制等状況一覧表_事業所数４.Substring(4, 2), "")) & "'"
+                        sql += ",J300204 = '" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数４.Trim <> "", Mid(g介護給付費算定に係る体制等状況一覧表_事業所数４, 1, 2), "")) & "'"
+                        sql += ",J300304 = '" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数４.Trim <> "", Mid(g介護給付費算定に係る体制等状況一覧表_事業所数４, 3, 2), "")) & "'"
+                        sql += ",J300404 = '" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数４.Trim <> "", Mid(g介護給付費算定に係る体制等状況一覧表_事業所数４, 5, 2), "")) & "'"
                         If str1.Trim <> "" And g介護給付費算定に係る体制等状況一覧表_事業所数４.Trim <> "" Then
                             sql += ",J304004 = '" & QuoteSqlText(Refer("附表事業名", "中名称", "NENDO='" & str2 & "' AND 区分=2 AND CD='" & QuoteSqlText(g介護給付費算定に係る体制等状況一覧表_事業所数４.Trim) & "'")) & "'"
                         Else
@@ -104,9 +104,9 @@ Partial Public Class FPDCLASSjH30
                         sql += ",J304404 = " & Val(JISYFDW2(24, r)) / 100000
                         sql += ",J304504 = " & Val(JISYFDW2(25, r))
                         sql += ",J300105 = '" & QuoteSqlText(JISYFDW2(26, r)) & "'"
-                        sql += ",J300205 = '" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数５.Trim <> "", g介護給付費算定に係る体制等状況一覧表_事業所数５.Substring(0, 2), "")) & "'"
-                        sql += ",J300305 = '" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数５.Trim <> "", g介護給付費算定に係る体制等状況一覧表_事業所数５.Substring(2, 2), "")) & "'"
-                        sql += ",J300405 = '" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数５.Trim <> "", g介護給付費算定に係る体制等状況一覧表_事業所数５.Substring(4, 2), "")) & "'"
+                        sql += ",J300205 = '" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数５.Trim <> "", Mid(g介護給付費算定に係る体制等状況一覧表_事業所数５, 1, 2), "")) & "'"
+                        sql += ",J300305 = '" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数５.Trim <> "", Mid(g介護給付費算定に係る体制等状況一覧表_事業所数５, 3, 2), "")) & "'"
+                        sql += ",J300405 = '" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数５.Trim <> "", Mid(g介護給付費算定に係る体制等状況一覧表_事業所数５, 5, 2), "")) & "'"
                         If str1.Trim <> "" And g介護給付費算定に係る体制等状況一覧表_事業所数５.Trim <> "" Then
                             sql += ",J304005 = '" & QuoteSqlText(Refer("附表事業名", "中名称", "NENDO='" & str2 & "' AND 区分=2 AND CD='" & QuoteSqlText(g介護給付費算定に係る体制等状況一覧表_事業所数５.Trim) & "'")) & "'"
                         Else
@@ -116,9 +116,9 @@ Partial Public Class FPDCLASSjH30
                         sql += ",J304405 = " & Val(JISYFDW2(28, r)) / 100000
                         sql += ",J304505 = " & Val(JISYFDW2(29, r))
                         sql += ",J300106 = '" & QuoteSqlText(JISYFDW2(30, r)) & "'"
-                        sql += ",J300206 = '" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数６.Trim <> "", g介護給付費算定に係る体制等状況一覧表_事業所数６.Substring(0, 2), "")) & "'"
-                        sql += ",J300306 = '" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数６.Trim <> "", g介護給付費算定に係る体制等状況一覧表_事業所数６.Substring(2, 2), "")) & "'"
-                        sql += ",J300406 = '" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数６.Trim <> "", g介護給付費算定に係る体制等状況一覧表_事業所数６.Substring(4, 2), "")) & "'"
+                        sql += ",J300206 = '" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数６.Trim <> "", Mid(g介護給付費算定に係る体制等状況一覧表_事業所数６, 1, 2), "")) & "'"
+                        sql += ",J300306 = '" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数６.Trim <> "", Mid(g介護給付費算定に係る体制等状況一覧表_事業所数６, 3, 2), "")) & "'"
+                        sql += ",J300406 = '" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数６.Trim <> "", Mid(g介護給付費算定に係る体制等状況一覧表_事業所数６, 5, 2), "")) & "'"
                         If str1.Trim <> "" And g介護給付費算定に係る体制等状況一覧表_事業所数６.Trim <> "" Then
                             sql += ",J304006 = '" & QuoteSqlText(Refer("附表事業名", "中名称", "NENDO='" & str2 & "' AND 区分=2 AND CD='" & QuoteSqlText(g介護給付費算定に係る体制等状況一覧表_事業所数６.Trim) & "'")) & "'"
                         Else
@@ -128,9 +128,9 @@ Partial Public Class FPDCLASSjH30
                         sql += ",J304406 = " & Val(JISYFDW2(32, r)) / 100000
                         sql += ",J304506 = " & Val(JISYFDW2(33, r))
                         sql += ",J300107 = '" & QuoteSqlText(JISYFDW2(34, r)) & "'"
-                        sql += ",J300207 = '" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数７.Trim <> "", g介護給付費算定に係る体制等状況一覧表_事業所数７.Substring(0, 2), "")) & "'"
-                        sql += ",J300307 = '" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数７.Trim <> "", g介護給付費算定に係る体制等状況一覧表_事業所数７.Substring(2, 2), "")) & "'"
-                        sql += ",J300407 = '" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数７.Trim <> "", g介護給付費算定に係る体制等状況一覧表_事業所数７.Substring(4, 2), "")) & "'"
+                        sql += ",J300207 = '" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数７.Trim <> "", Mid(g介護給付費算定に係る体制等状況一覧表_事業所数７, 1, 2), "")) & "'"
+                        sql += ",J300307 = '" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数７.Trim <> "", Mid(g介護給付費算定に係る体制等状況一覧表_事業所数７, 3, 2), "")) & "'"
+                        sql += ",J300407 = '" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数７.Trim <> "", Mid(g介護給付費算定に係る体制等状況一覧表_事業所数７, 5, 2), "")) & "'"
                         If str1.Trim <> "" And g介護給付費算定に係る体制等状況一覧表_事業所数７.Trim <> "" Then
                             sql += ",J304007 = '" & QuoteSqlText(Refer("附表事業名", "中名称", "NENDO='" & str2 & "' AND 区分=2 AND CD='" & QuoteSqlText(g介護給付費算定に係る体制等状況一覧表_事業所数７.Trim) & "'")) & "'"
                         Else
@@ -252,9 +252,9 @@ Partial Public Class FPDCLASSjH30
                             sql += "," & Val(JISYFDW2(8, r))
                             sql += "," & Val(JISYFDW2(9, r))
                             sql += ", '" & QuoteSqlText(JISYFDW2(10, r)) & "'"
-                            sql += ",'" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数１.Trim <> "", g介護給付費算定に係る体制等状況一覧表_事業所数１.Substring(0, 2), "")) & "'"
-                            sql += ",'" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数１.Trim <> "", g介護給付費算定に係る体制等状況一覧表_事業所数１.Substring(2, 2), "")) & "'"
-                            sql += ",'" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数１.Trim <> "", g介護給付費算定に係る体制等状況一覧表_事業所数１.Substring(4, 2), "")) & "'"
+                            sql += ",'" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数１.Trim <> "", Mid(g介護給付費算定に係る体制等状況一覧表_事業所数１, 1, 2), "")) & "'"
+                            sql += ",'" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数１.Trim <> "", Mid(g介護給付費算定に係る体制等状況一覧表_事業所数１, 3, 2), "")) & "'"
+                            sql += ",'" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数１.Trim <> "", Mid(g介護給付費算定に係る体制等状況一覧表_事業所数１, 5, 2), "")) & "'"
                             If str1.Trim <> "" And g介護給付費算定に係る体制等状況一覧表_事業所数１.Trim <> "" Then
                                 sql += ", '" & QuoteSqlText(Refer("附表事業名", "中名称", "NENDO='" & str2 & "' AND 区分=2 AND CD='" & QuoteSqlText(g介護給付費算定に係る体制等状況一覧表_事業所数１.Trim) & "'")) & "'"
                             Else
@@ -264,9 +264,9 @@ Partial Public Class FPDCLASSjH30
                             sql += "," & Val(JISYFDW2(12, r)) / 100000
                             sql += "," & Val(JISYFDW2(13, r))
                             sql += ", '" & QuoteSqlText(JISYFDW2(14, r)) & "'"
-                            sql += ",'" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数２.Trim <> "", g介護給付費算定に係る体制等状況一覧表_事業所数２.Substring(0, 2), "")) & "'"
-                            sql += ",'" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数２.Trim <> "", g介護給付費算定に係る体制等状況一覧表_事業所数２.Substring(2, 2), "")) & "'"
-                            sql += ",'" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数２.Trim <> "", g介護給付費算定に係る体制等状況一覧表_事業所数２.Substring(4, 2), "")) & "'"
+                            sql += ",'" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数２.Trim <> "", Mid(g介護給付費算定に係る体制等状況一覧表_事業所数２, 1, 2), "")) & "'"
+                            sql += ",'" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数２.Trim <> "", Mid(g介護給付費算定に係る体制等状況一覧表_事業所数２, 3, 2), "")) & "'"
+                            sql += ",'" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数２.Trim <> "", Mid(g介護給付費算定に係る体制等状況一覧表_事業所数２, 5, 2), "")) & "'"
                             If str1.Trim <> "" And g介護給付費算定に係る体制等状況一覧表_事業所数２.Trim <> "" Then
                                 sql += ", '" & QuoteSqlText(Refer("附表事業名", "中名称", "NENDO='" & str2 & "' AND 区分=2 AND CD='" & QuoteSqlText(g介護給付費算定に係る体制等状況一覧表_事業所数２.Trim) & "'")) & "'"
                             Else
@@ -276,9 +276,9 @@ Partial Public Class FPDCLASSjH30
                             sql += "," & Val(JISYFDW2(16, r)) / 100000
                             sql += "," & Val(JISYFDW2(17, r))
                             sql += ", '" & QuoteSqlText(JISYFDW2(18, r)) & "'"
-                            sql += ",'" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数３.Trim <> "", g介護給付費算定に係る体制等状況一覧表_事業所数３.Substring(0, 2), "")) & "'"
-                            sql += ",'" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数３.Trim <> "", g介護給付費算定に係る体制等状況一覧表_事業所数３.Substring(2, 2), "")) & "'"
-                            sql += ",'" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数３.Trim <> "", g介護給付費算定に係る体制等状況一覧表_事業所数３.Substring(4, 2), "")) & "'"
+                            sql += ",'" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数３.Trim <> "", Mid(g介護給付費算定に係る体制等状況一覧表_事業所数３, 1, 2), "")) & "'"
+                            sql += ",'" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数３.Trim <> "", Mid(g介護給付費算定に係る体制等状況一覧表_事業所数３, 3, 2), "")) & "'"
+                            sql += ",'" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数３.Trim <> "", Mid(g介護給付費算定に係る体制等状況一覧表_事業所数３, 5, 2), "")) & "'"
                             If str1.Trim <> "" And g介護給付費算定に係る体制等状況一覧表_事業所数３.Trim <> "" Then
                                 sql += ", '" & QuoteSqlText(Refer("附表事業名", "中名称", "NENDO='" & str2 & "' AND 区分=2 AND CD='" & QuoteSqlText(g介護給付費算定に係る体制等状況一覧表_事業所数３.Trim) & "'")) & "'"
                             Else
@@ -288,9 +288,9 @@ Partial Public Class FPDCLASSjH30
                             sql += "," & Val(JISYFDW2(20, r)) / 100000
                             sql += "," & Val(JISYFDW2(21, r))
                             sql += ", '" & QuoteSqlText(JISYFDW2(22, r)) & "'"
-                            sql += ",'" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数４.Trim <> "", g介護給付費算定に係る体制等状況一覧表_事業所数４.Substring(0, 2), "")) & "'"
-                            sql += ",'" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数４.Trim <> "", g介護給付費算定に係る体制等状況一覧表_事業所数４.Substring(2, 2), "")) & "'"
-                            sql += ",'" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数４.Trim <> "", g介護給付費算定に係る体制等状況一覧表_事業所数４.Substring(4, 2), "")) & "'"
+                            sql += ",'" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数４.Trim <> "", Mid(g介護給付費算定に係る体制等状況一覧表_事業所数４, 1, 2), "")) & "'"
+                            sql += ",'" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数４.Trim <> "", Mid(g介護給付費算定に係る体制等状況一覧表_事業所数４, 3, 2), "")) & "'"
+                            sql += ",'" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数４.Trim <> "", Mid(g介護給付費算定に係る体制等状況一覧表_事業所数４, 5, 2), "")) & "'"
                             If str1.Trim <> "" And g介護給付費算定に係る体制等状況一覧表_事業所数４.Trim <> "" Then
                                 sql += ", '" & QuoteSqlText(Refer("附表事業名", "中名称", "NENDO='" & str2 & "' AND 区分=2 AND CD='" & QuoteSqlText(g介護給付費算定に係る体制等状況一覧表_事業所数４.Trim) & "'")) & "'"
                             Else
@@ -300,9 +300,9 @@ Partial Public Class FPDCLASSjH30
                             sql += "," & Val(JISYFDW2(24, r)) / 100000
                             sql += "," & Val(JISYFDW2(25, r))
                             sql += ", '" & QuoteSqlText(JISYFDW2(26, r)) & "'"
-                            sql += ",'" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数５.Trim <> "", g介護給付費算定に係る体制等状況一覧表_事業所数５.Substring(0, 2), "")) & "'"
-                            sql += ",'" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数５.Trim <> "", g介護給付費算定に係る体制等状況一覧表_事業所数５.Substring(2, 2), "")) & "'"
-                            sql += ",'" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数５.Trim <> "", g介護給付費算定に係る体制等状況一覧表_事業所数５.Substring(4, 2), "")) & "'"
+                            sql += ",'" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数５.Trim <> "", Mid(g介護給付費算定に係る体制等状況一覧表_事業所数５, 1, 2), "")) & "'"
+                            sql += ",'" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数５.Trim <> "", Mid(g介護給付費算定に係る体制等状況一覧表_事業所数５, 3, 2), "")) & "'"
+                            sql += ",'" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数５.Trim <> "", Mid(g介護給付費算定に係る体制等状況一覧表_事業所数５, 5, 2), "")) & "'"
                             If str1.Trim <> "" And g介護給付費算定に係る体制等状況一覧表_事業所数５.Trim <> "" Then
                                 sql += ", '" & QuoteSqlText(Refer("附表事業名", "中名称", "NENDO='" & str2 & "' AND 区分=2 AND CD='" & QuoteSqlText(g介護給付費算定に係る体制等状況一覧表_事業所数５.Trim) & "'")) & "'"
                             Else
@@ -312,9 +312,9 @@ Partial Public Class FPDCLASSjH30
                             sql += "," & Val(JISYFDW2(28, r)) / 100000
                             sql += "," & Val(JISYFDW2(29, r))
                             sql += ", '" & QuoteSqlText(JISYFDW2(30, r)) & "'"
-                            sql += ",'" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数６.Trim <> "", g介護給付費算定に係る体制等状況一覧表_事業所数６.Substring(0, 2), "")) & "'"
-                            sql += ",'" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数６.Trim <> "", g介護給付費算定に係る体制等状況一覧表_事業所数６.Substring(2, 2), "")) & "'"
-                            sql += ",'" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数６.Trim <> "", g介護給付費算定に係る体制等状況一覧表_事業所数６.Substring(4, 2), "")) & "'"
+                            sql += ",'" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数６.Trim <> "", Mid(g介護給付費算定に係る体制等状況一覧表_事業所数６, 1, 2), "")) & "'"
+                            sql += ",'" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数６.Trim <> "", Mid(g介護給付費算定に係る体制等状況一覧表_事業所数６, 3, 2), "")) & "'"
+                            sql += ",'" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数６.Trim <> "", Mid(g介護給付費算定に係る体制等状況一覧表_事業所数６, 5, 2), "")) & "'"
                             If str1.Trim <> "" And g介護給付費算定に係る体制等状況一覧表_事業所数６.Trim <> "" Then
                                 sql += ", '" & QuoteSqlText(Refer("附表事業名", "中名称", "NENDO='" & str2 & "' AND 区分=2 AND CD='" & QuoteSqlText(g介護給付費算定に係る体制等状況一覧表_事業所数６.Trim) & "'")) & "'"
                             Else
@@ -324,9 +324,9 @@ Partial Public Class FPDCLASSjH30
                             sql += "," & Val(JISYFDW2(32, r)) / 100000
                             sql += "," & Val(JISYFDW2(33, r))
                             sql += ", '" & QuoteSqlText(JISYFDW2(34, r)) & "'"
-                            sql += ",'" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数７.Trim <> "", g介護給付費算定に係る体制等状況一覧表_事業所数７.Substring(0, 2), "")) & "'"
-                            sql += ",'" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数７.Trim <> "", g介護給付費算定に係る体制等状況一覧表_事業所数７.Substring(2, 2), "")) & "'"
-                            sql += ",'" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数７.Trim <> "", g介護給付費算定に係る体制等状況一覧表_事業所数７.Substring(4, 2), "")) & "'"
+                            sql += ",'" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数７.Trim <> "", Mid(g介護給付費算定に係る体制等状況一覧表_事業所数７, 1, 2), "")) & "'"
+                            sql += ",'" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数７.Trim <> "", Mid(g介護給付費算定に係る体制等状況一覧表_事業所数７, 3, 2), "")) & "'"
+                            sql += ",'" & QuoteSqlText(If(g介護給付費算定に係る体制等状況一覧表_事業所数７.Trim <> "", Mid(g介護給付費算定に係る体制等状況一覧表_事業所数７, 5, 2), "")) & "'"
                             If str1.Trim <> "" And g介護給付費算定に係る体制等状況一覧表_事業所数７.Trim <> "" Then
                                 sql += ", '" & QuoteSqlText(Refer("附表事業名", "中名称", "NENDO='" & str2 & "' AND 区分=2 AND CD='" & QuoteSqlText(g介護給付費算定に係る体制等状況一覧表_事業所数７.Trim) & "'")) & "'"
                             Else

@@ -184,12 +184,12 @@ Partial Public Class FPDCLASSjH30
                         ' untrimmed value, while only the blank test trims it. A code with leading
                         ' spaces therefore gives parts shifted by those spaces.
                         strSQL += ",J100101 = '" & SqlText(JISYFDW2(19, i)) & "'"                                                                    ''（11）中分類1101分類コード(連番)1
-                        ' A code that is not blank must have at least six characters, because
-                        ' Substring(4, 2) throws on shorter text. "010203" is split into "01",
+                        ' A code that is not blank is split into two-character parts, and
+                        ' shorter text gives shorter or empty parts. "010203" is split into "01",
                         ' "02" and "03".
-                        strSQL += ",J100201 = '" & SqlText(If(w中分類1101.Trim <> "", w中分類1101.Substring(0, 2), "")) & "'"                         ''（11）中分類1101分類コード(小分類)2
-                        strSQL += ",J100301 = '" & SqlText(If(w中分類1101.Trim <> "", w中分類1101.Substring(2, 2), "")) & "'"                         ''（11）中分類1101分類コード(食事の種類)3
-                        strSQL += ",J100401 = '" & SqlText(If(w中分類1101.Trim <> "", w中分類1101.Substring(4, 2), "")) & "'"                         ''（11）中分類1101分類コード(技法)4
+                        strSQL += ",J100201 = '" & SqlText(If(w中分類1101.Trim <> "", Mid(w中分類1101, 1, 2), "")) & "'"                         ''（11）中分類1101分類コード(小分類)2
+                        strSQL += ",J100301 = '" & SqlText(If(w中分類1101.Trim <> "", Mid(w中分類1101, 3, 2), "")) & "'"                         ''（11）中分類1101分類コード(食事の種類)3
+                        strSQL += ",J100401 = '" & SqlText(If(w中分類1101.Trim <> "", Mid(w中分類1101, 5, 2), "")) & "'"                         ''（11）中分類1101分類コード(技法)4
                         ' 生年月日 is never blank, so only the code decides. A blank code stores ''
                         ' without calling Refer. The lookup matches NENDO against the same date
                         ' text as w年度, with 区分=2 and the trimmed code. The name found is passed
@@ -212,9 +212,9 @@ Partial Public Class FPDCLASSjH30
                         strSQL += ",J104801 = " & Val(JISYFDW2(25, i))                                                                 ''（11）中分類都道府県補助額1
                         ' The second 1x block reads fields 26 to 32.
                         strSQL += ",J100102 = '" & SqlText(JISYFDW2(26, i)) & "'"                                                                    ''（12）中分類1201分類コード(連番)1
-                        strSQL += ",J100202 = '" & SqlText(If(w中分類1201.Trim <> "", w中分類1201.Substring(0, 2), "")) & "'"                         ''（12）中分類1201分類コード(小分類)2
-                        strSQL += ",J100302 = '" & SqlText(If(w中分類1201.Trim <> "", w中分類1201.Substring(2, 2), "")) & "'"                         ''（12）中分類1201分類コード(食事の種類)3
-                        strSQL += ",J100402 = '" & SqlText(If(w中分類1201.Trim <> "", w中分類1201.Substring(4, 2), "")) & "'"                         ''（12）中分類1201分類コード(技法)4
+                        strSQL += ",J100202 = '" & SqlText(If(w中分類1201.Trim <> "", Mid(w中分類1201, 1, 2), "")) & "'"                         ''（12）中分類1201分類コード(小分類)2
+                        strSQL += ",J100302 = '" & SqlText(If(w中分類1201.Trim <> "", Mid(w中分類1201, 3, 2), "")) & "'"                         ''（12）中分類1201分類コード(食事の種類)3
+                        strSQL += ",J100402 = '" & SqlText(If(w中分類1201.Trim <> "", Mid(w中分類1201, 5, 2), "")) & "'"                         ''（12）中分類1201分類コード(技法)4
                         If 生年月日.Trim <> "" And w中分類1201.Trim <> "" Then
                             strSQL += ",J104002 = '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlText(w中分類1201.Trim) & "'")) & "'"
                         Else
@@ -228,9 +228,9 @@ Partial Public Class FPDCLASSjH30
                         strSQL += ",J104802 = " & Val(JISYFDW2(32, i))                                                                 ''（12）中分類都道府県補助額2
                         ' The third 1x block reads fields 33 to 39.
                         strSQL += ",J100103 = '" & SqlText(JISYFDW2(33, i)) & "'"                                                                    ''（13）中分類1301分類コード(連番)1
-                        strSQL += ",J100203 = '" & SqlText(If(w中分類1301.Trim <> "", w中分類1301.Substring(0, 2), "")) & "'"                         ''（13）中分類1301分類コード(小分類)2
-                        strSQL += ",J100303 = '" & SqlText(If(w中分類1301.Trim <> "", w中分類1301.Substring(2, 2), "")) & "'"                         ''（13）中分類1301分類コード(食事の種類)3
-                        strSQL += ",J100403 = '" & SqlText(If(w中分類1301.Trim <> "", w中分類1301.Substring(4, 2), "")) & "'"                         ''（13）中分類1301分類コード(技法)4
+                        strSQL += ",J100203 = '" & SqlText(If(w中分類1301.Trim <> "", Mid(w中分類1301, 1, 2), "")) & "'"                         ''（13）中分類1301分類コード(小分類)2
+                        strSQL += ",J100303 = '" & SqlText(If(w中分類1301.Trim <> "", Mid(w中分類1301, 3, 2), "")) & "'"                         ''（13）中分類1301分類コード(食事の種類)3
+                        strSQL += ",J100403 = '" & SqlText(If(w中分類1301.Trim <> "", Mid(w中分類1301, 5, 2), "")) & "'"                         ''（13）中分類1301分類コード(技法)4
                         If 生年月日.Trim <> "" And w中分類1301.Trim <> "" Then
                             strSQL += ",J104003 = '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlText(w中分類1301.Trim) & "'")) & "'"
                         Else
@@ -244,9 +244,9 @@ Partial Public Class FPDCLASSjH30
                         strSQL += ",J104803 = " & Val(JISYFDW2(39, i))                                                                 ''（13）中分類都道府県補助額3
                         ' The fourth 1x block reads fields 40 to 46.
                         strSQL += ",J100104 = '" & SqlText(JISYFDW2(40, i)) & "'"                                                                    ''（14）中分類1401分類コード(連番)1
-                        strSQL += ",J100204 = '" & SqlText(If(w中分類1401.Trim <> "", w中分類1401.Substring(0, 2), "")) & "'"                         ''（14）中分類1401分類コード(小分類)2
-                        strSQL += ",J100304 = '" & SqlText(If(w中分類1401.Trim <> "", w中分類1401.Substring(2, 2), "")) & "'"                         ''（14）中分類1401分類コード(食事の種類)3
-                        strSQL += ",J100404 = '" & SqlText(If(w中分類1401.Trim <> "", w中分類1401.Substring(4, 2), "")) & "'"                         ''（14）中分類1401分類コード(技法)4
+                        strSQL += ",J100204 = '" & SqlText(If(w中分類1401.Trim <> "", Mid(w中分類1401, 1, 2), "")) & "'"                         ''（14）中分類1401分類コード(小分類)2
+                        strSQL += ",J100304 = '" & SqlText(If(w中分類1401.Trim <> "", Mid(w中分類1401, 3, 2), "")) & "'"                         ''（14）中分類1401分類コード(食事の種類)3
+                        strSQL += ",J100404 = '" & SqlText(If(w中分類1401.Trim <> "", Mid(w中分類1401, 5, 2), "")) & "'"                         ''（14）中分類1401分類コード(技法)4
                         If 生年月日.Trim <> "" And w中分類1401.Trim <> "" Then
                             strSQL += ",J104004 = '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlText(w中分類1401.Trim) & "'")) & "'"
                         Else
@@ -260,9 +260,9 @@ Partial Public Class FPDCLASSjH30
                         strSQL += ",J104804 = " & Val(JISYFDW2(46, i))                                                                 ''（14）中分類都道府県補助額4
                         ' The fifth 1x block reads fields 47 to 53.
                         strSQL += ",J100105 = '" & SqlText(JISYFDW2(47, i)) & "'"                                                                    ''（15）中分類1501分類コード(連番)1
-                        strSQL += ",J100205 = '" & SqlText(If(w中分類1501.Trim <> "", w中分類1501.Substring(0, 2), "")) & "'"                         ''（15）中分類1501分類コード(小分類)2
-                        strSQL += ",J100305 = '" & SqlText(If(w中分類1501.Trim <> "", w中分類1501.Substring(2, 2), "")) & "'"                         ''（15）中分類1501分類コード(食事の種類)3
-                        strSQL += ",J100405 = '" & SqlText(If(w中分類1501.Trim <> "", w中分類1501.Substring(4, 2), "")) & "'"                         ''（15）中分類1501分類コード(技法)4
+                        strSQL += ",J100205 = '" & SqlText(If(w中分類1501.Trim <> "", Mid(w中分類1501, 1, 2), "")) & "'"                         ''（15）中分類1501分類コード(小分類)2
+                        strSQL += ",J100305 = '" & SqlText(If(w中分類1501.Trim <> "", Mid(w中分類1501, 3, 2), "")) & "'"                         ''（15）中分類1501分類コード(食事の種類)3
+                        strSQL += ",J100405 = '" & SqlText(If(w中分類1501.Trim <> "", Mid(w中分類1501, 5, 2), "")) & "'"                         ''（15）中分類1501分類コード(技法)4
                         If 生年月日.Trim <> "" And w中分類1501.Trim <> "" Then
                             strSQL += ",J104005 = '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlText(w中分類1501.Trim) & "'")) & "'"
                         Else
@@ -276,9 +276,9 @@ Partial Public Class FPDCLASSjH30
                         strSQL += ",J104805 = " & Val(JISYFDW2(53, i))                                                                 ''（15）中分類都道府県補助額5
                         ' The sixth 1x block reads fields 54 to 60.
                         strSQL += ",J100106 = '" & SqlText(JISYFDW2(54, i)) & "'"                                                                    ''（16）中分類1601分類コード(連番)1
-                        strSQL += ",J100206 = '" & SqlText(If(w中分類1601.Trim <> "", w中分類1601.Substring(0, 2), "")) & "'"                         ''（16）中分類1601分類コード(小分類)2
-                        strSQL += ",J100306 = '" & SqlText(If(w中分類1601.Trim <> "", w中分類1601.Substring(2, 2), "")) & "'"                         ''（16）中分類1601分類コード(食事の種類)3
-                        strSQL += ",J100406 = '" & SqlText(If(w中分類1601.Trim <> "", w中分類1601.Substring(4, 2), "")) & "'"                         ''（16）中分類1601分類コード(技法)4
+                        strSQL += ",J100206 = '" & SqlText(If(w中分類1601.Trim <> "", Mid(w中分類1601, 1, 2), "")) & "'"                         ''（16）中分類1601分類コード(小分類)2
+                        strSQL += ",J100306 = '" & SqlText(If(w中分類1601.Trim <> "", Mid(w中分類1601, 3, 2), "")) & "'"                         ''（16）中分類1601分類コード(食事の種類)3
+                        strSQL += ",J100406 = '" & SqlText(If(w中分類1601.Trim <> "", Mid(w中分類1601, 5, 2), "")) & "'"                         ''（16）中分類1601分類コード(技法)4
                         If 生年月日.Trim <> "" And w中分類1601.Trim <> "" Then
                             strSQL += ",J104006 = '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlText(w中分類1601.Trim) & "'")) & "'"
                         Else
@@ -292,9 +292,9 @@ Partial Public Class FPDCLASSjH30
                         strSQL += ",J104806 = " & Val(JISYFDW2(60, i))                                                                 ''（16）中分類都道府県補助額6
                         ' The seventh 1x block reads fields 61 to 67.
                         strSQL += ",J100107 = '" & SqlText(JISYFDW2(61, i)) & "'"                                                                    ''（17）中分類1701分類コード(連番)1
-                        strSQL += ",J100207 = '" & SqlText(If(w中分類1701.Trim <> "", w中分類1701.Substring(0, 2), "")) & "'"                         ''（17）中分類1701分類コード(小分類)2
-                        strSQL += ",J100307 = '" & SqlText(If(w中分類1701.Trim <> "", w中分類1701.Substring(2, 2), "")) & "'"                         ''（17）中分類1701分類コード(食事の種類)3
-                        strSQL += ",J100407 = '" & SqlText(If(w中分類1701.Trim <> "", w中分類1701.Substring(4, 2), "")) & "'"                         ''（17）中分類1701分類コード(技法)4
+                        strSQL += ",J100207 = '" & SqlText(If(w中分類1701.Trim <> "", Mid(w中分類1701, 1, 2), "")) & "'"                         ''（17）中分類1701分類コード(小分類)2
+                        strSQL += ",J100307 = '" & SqlText(If(w中分類1701.Trim <> "", Mid(w中分類1701, 3, 2), "")) & "'"                         ''（17）中分類1701分類コード(食事の種類)3
+                        strSQL += ",J100407 = '" & SqlText(If(w中分類1701.Trim <> "", Mid(w中分類1701, 5, 2), "")) & "'"                         ''（17）中分類1701分類コード(技法)4
                         If 生年月日.Trim <> "" And w中分類1701.Trim <> "" Then
                             strSQL += ",J104007 = '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlText(w中分類1701.Trim) & "'")) & "'"
                         Else
@@ -308,9 +308,9 @@ Partial Public Class FPDCLASSjH30
                         strSQL += ",J104807 = " & Val(JISYFDW2(67, i))                                                                 ''（17）中分類都道府県補助額7
                         ' The eighth 1x block reads fields 68 to 74.
                         strSQL += ",J100108 = '" & SqlText(JISYFDW2(68, i)) & "'"                                                                    ''（18）中分類1801分類コード(連番)1
-                        strSQL += ",J100208 = '" & SqlText(If(w中分類1801.Trim <> "", w中分類1801.Substring(0, 2), "")) & "'"                         ''（18）中分類1801分類コード(小分類)2
-                        strSQL += ",J100308 = '" & SqlText(If(w中分類1801.Trim <> "", w中分類1801.Substring(2, 2), "")) & "'"                         ''（18）中分類1801分類コード(食事の種類)3
-                        strSQL += ",J100408 = '" & SqlText(If(w中分類1801.Trim <> "", w中分類1801.Substring(4, 2), "")) & "'"                         ''（18）中分類1801分類コード(技法)4
+                        strSQL += ",J100208 = '" & SqlText(If(w中分類1801.Trim <> "", Mid(w中分類1801, 1, 2), "")) & "'"                         ''（18）中分類1801分類コード(小分類)2
+                        strSQL += ",J100308 = '" & SqlText(If(w中分類1801.Trim <> "", Mid(w中分類1801, 3, 2), "")) & "'"                         ''（18）中分類1801分類コード(食事の種類)3
+                        strSQL += ",J100408 = '" & SqlText(If(w中分類1801.Trim <> "", Mid(w中分類1801, 5, 2), "")) & "'"                         ''（18）中分類1801分類コード(技法)4
                         If 生年月日.Trim <> "" And w中分類1801.Trim <> "" Then
                             strSQL += ",J104008 = '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlText(w中分類1801.Trim) & "'")) & "'"
                         Else
@@ -325,9 +325,9 @@ Partial Public Class FPDCLASSjH30
                         ' The ninth 1x block reads fields 75 to 81. Field 81 is the highest field
                         ' index this method reads.
                         strSQL += ",J100109 = '" & SqlText(JISYFDW2(75, i)) & "'"                                                                    ''（19）中分類1901分類コード(連番)1
-                        strSQL += ",J100209 = '" & SqlText(If(w中分類1901.Trim <> "", w中分類1901.Substring(0, 2), "")) & "'"                         ''（19）中分類1901分類コード(小分類)2
-                        strSQL += ",J100309 = '" & SqlText(If(w中分類1901.Trim <> "", w中分類1901.Substring(2, 2), "")) & "'"                         ''（19）中分類1901分類コード(食事の種類)3
-                        strSQL += ",J100409 = '" & SqlText(If(w中分類1901.Trim <> "", w中分類1901.Substring(4, 2), "")) & "'"                         ''（19）中分類1901分類コード(技法)4
+                        strSQL += ",J100209 = '" & SqlText(If(w中分類1901.Trim <> "", Mid(w中分類1901, 1, 2), "")) & "'"                         ''（19）中分類1901分類コード(小分類)2
+                        strSQL += ",J100309 = '" & SqlText(If(w中分類1901.Trim <> "", Mid(w中分類1901, 3, 2), "")) & "'"                         ''（19）中分類1901分類コード(食事の種類)3
+                        strSQL += ",J100409 = '" & SqlText(If(w中分類1901.Trim <> "", Mid(w中分類1901, 5, 2), "")) & "'"                         ''（19）中分類1901分類コード(技法)4
                         If 生年月日.Trim <> "" And w中分類1901.Trim <> "" Then
                             strSQL += ",J104009 = '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlText(w中分類1901.Trim) & "'")) & "'"
                         Else
@@ -359,9 +359,9 @@ Partial Public Class FPDCLASSjH30
                         strSQL += ",J2031 = " & Val(wb全年度(11))                                    ''（20-2）その他食料
                         ' The first 2x block reads REC=02 indexes 12 to 18.
                         strSQL += ",J200101 = '" & SqlText(wb全年度(12)) & "'"                                            ''（20）中分類2001分類コード(連番)1
-                        strSQL += ",J200201 = '" & SqlText(If(w中分類2001.Trim <> "", w中分類2001.Substring(0, 2), "")) & "'"                        ''（20）中分類2001分類コード(小分類)2
-                        strSQL += ",J200301 = '" & SqlText(If(w中分類2001.Trim <> "", w中分類2001.Substring(2, 2), "")) & "'"                        ''（20）中分類2001分類コード(食事の種類)3
-                        strSQL += ",J200401 = '" & SqlText(If(w中分類2001.Trim <> "", w中分類2001.Substring(4, 2), "")) & "'"                        ''（20）中分類2001分類コード(技法)4
+                        strSQL += ",J200201 = '" & SqlText(If(w中分類2001.Trim <> "", Mid(w中分類2001, 1, 2), "")) & "'"                        ''（20）中分類2001分類コード(小分類)2
+                        strSQL += ",J200301 = '" & SqlText(If(w中分類2001.Trim <> "", Mid(w中分類2001, 3, 2), "")) & "'"                        ''（20）中分類2001分類コード(食事の種類)3
+                        strSQL += ",J200401 = '" & SqlText(If(w中分類2001.Trim <> "", Mid(w中分類2001, 5, 2), "")) & "'"                        ''（20）中分類2001分類コード(技法)4
                         If 生年月日.Trim <> "" And w中分類2001.Trim <> "" Then
                             strSQL += ",J204001 = '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlText(w中分類2001.Trim) & "'")) & "'"
                         Else
@@ -379,9 +379,9 @@ Partial Public Class FPDCLASSjH30
                         strSQL += ",J204801 = " & Val(wb全年度(18))                                    ''（20）中分類都道府県補助額1
                         ' The second 2x block reads REC=02 indexes 19 to 25.
                         strSQL += ",J200102 = '" & SqlText(wb全年度(19)) & "'"                                            ''（21）中分類2101分類コード(連番)1
-                        strSQL += ",J200202 = '" & SqlText(If(w中分類2101.Trim <> "", w中分類2101.Substring(0, 2), "")) & "'"                        ''（21）中分類2101分類コード(小分類)2
-                        strSQL += ",J200302 = '" & SqlText(If(w中分類2101.Trim <> "", w中分類2101.Substring(2, 2), "")) & "'"                        ''（21）中分類2101分類コード(食事の種類)3
-                        strSQL += ",J200402 = '" & SqlText(If(w中分類2101.Trim <> "", w中分類2101.Substring(4, 2), "")) & "'"                        ''（21）中分類2101分類コード(技法)4
+                        strSQL += ",J200202 = '" & SqlText(If(w中分類2101.Trim <> "", Mid(w中分類2101, 1, 2), "")) & "'"                        ''（21）中分類2101分類コード(小分類)2
+                        strSQL += ",J200302 = '" & SqlText(If(w中分類2101.Trim <> "", Mid(w中分類2101, 3, 2), "")) & "'"                        ''（21）中分類2101分類コード(食事の種類)3
+                        strSQL += ",J200402 = '" & SqlText(If(w中分類2101.Trim <> "", Mid(w中分類2101, 5, 2), "")) & "'"                        ''（21）中分類2101分類コード(技法)4
                         If 生年月日.Trim <> "" And w中分類2101.Trim <> "" Then
                             strSQL += ",J204002 = '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlText(w中分類2101.Trim) & "'")) & "'"
                         Else
@@ -396,9 +396,9 @@ Partial Public Class FPDCLASSjH30
                         strSQL += ",J204802 = " & Val(wb全年度(25))                                                                 ''（21）中分類都道府県補助額2
                         ' The third 2x block reads REC=02 indexes 26 to 32.
                         strSQL += ",J200103 = '" & SqlText(wb全年度(26)) & "'"                                            ''（22）中分類2201分類コード(連番)1
-                        strSQL += ",J200203 = '" & SqlText(If(w中分類2201.Trim <> "", w中分類2201.Substring(0, 2), "")) & "'"                        ''（22）中分類2201分類コード(小分類)2
-                        strSQL += ",J200303 = '" & SqlText(If(w中分類2201.Trim <> "", w中分類2201.Substring(2, 2), "")) & "'"                        ''（22）中分類2201分類コード(食事の種類)3
-                        strSQL += ",J200403 = '" & SqlText(If(w中分類2201.Trim <> "", w中分類2201.Substring(4, 2), "")) & "'"                        ''（22）中分類2201分類コード(技法)4
+                        strSQL += ",J200203 = '" & SqlText(If(w中分類2201.Trim <> "", Mid(w中分類2201, 1, 2), "")) & "'"                        ''（22）中分類2201分類コード(小分類)2
+                        strSQL += ",J200303 = '" & SqlText(If(w中分類2201.Trim <> "", Mid(w中分類2201, 3, 2), "")) & "'"                        ''（22）中分類2201分類コード(食事の種類)3
+                        strSQL += ",J200403 = '" & SqlText(If(w中分類2201.Trim <> "", Mid(w中分類2201, 5, 2), "")) & "'"                        ''（22）中分類2201分類コード(技法)4
                         If 生年月日.Trim <> "" And w中分類2201.Trim <> "" Then
                             strSQL += ",J204003 = '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlText(w中分類2201.Trim) & "'")) & "'"
                         Else
@@ -413,9 +413,9 @@ Partial Public Class FPDCLASSjH30
                         strSQL += ",J204803 = " & Val(wb全年度(32))                                                                 ''（22）中分類都道府県補助額3
                         ' The fourth 2x block reads REC=02 indexes 33 to 39.
                         strSQL += ",J200104 = '" & SqlText(wb全年度(33)) & "'"                                            ''（23）中分類2301分類コード(連番)1
-                        strSQL += ",J200204 = '" & SqlText(If(w中分類2301.Trim <> "", w中分類2301.Substring(0, 2), "")) & "'"                        ''（23）中分類2301分類コード(小分類)2
-                        strSQL += ",J200304 = '" & SqlText(If(w中分類2301.Trim <> "", w中分類2301.Substring(2, 2), "")) & "'"                        ''（23）中分類2301分類コード(食事の種類)3
-                        strSQL += ",J200404 = '" & SqlText(If(w中分類2301.Trim <> "", w中分類2301.Substring(4, 2), "")) & "'"                        ''（23）中分類2301分類コード(技法)4
+                        strSQL += ",J200204 = '" & SqlText(If(w中分類2301.Trim <> "", Mid(w中分類2301, 1, 2), "")) & "'"                        ''（23）中分類2301分類コード(小分類)2
+                        strSQL += ",J200304 = '" & SqlText(If(w中分類2301.Trim <> "", Mid(w中分類2301, 3, 2), "")) & "'"                        ''（23）中分類2301分類コード(食事の種類)3
+                        strSQL += ",J200404 = '" & SqlText(If(w中分類2301.Trim <> "", Mid(w中分類2301, 5, 2), "")) & "'"                        ''（23）中分類2301分類コード(技法)4
                         If 生年月日.Trim <> "" And w中分類2301.Trim <> "" Then
                             strSQL += ",J204004 = '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlText(w中分類2301.Trim) & "'")) & "'"
                         Else
@@ -430,9 +430,9 @@ Partial Public Class FPDCLASSjH30
                         strSQL += ",J204804 = " & Val(wb全年度(39))                                                                 ''（23）中分類都道府県補助額4
                         ' The fifth 2x block reads REC=02 indexes 40 to 46.
                         strSQL += ",J200105 = '" & SqlText(wb全年度(40)) & "'"                                            ''（24）中分類2401分類コード(連番)1
-                        strSQL += ",J200205 = '" & SqlText(If(w中分類2401.Trim <> "", w中分類2401.Substring(0, 2), "")) & "'"                        ''（24）中分類2401分類コード(小分類)2
-                        strSQL += ",J200305 = '" & SqlText(If(w中分類2401.Trim <> "", w中分類2401.Substring(2, 2), "")) & "'"                        ''（24）中分類2401分類コード(食事の種類)3
-                        strSQL += ",J200405 = '" & SqlText(If(w中分類2401.Trim <> "", w中分類2401.Substring(4, 2), "")) & "'"                        ''（24）中分類2401分類コード(技法)4
+                        strSQL += ",J200205 = '" & SqlText(If(w中分類2401.Trim <> "", Mid(w中分類2401, 1, 2), "")) & "'"                        ''（24）中分類2401分類コード(小分類)2
+                        strSQL += ",J200305 = '" & SqlText(If(w中分類2401.Trim <> "", Mid(w中分類2401, 3, 2), "")) & "'"                        ''（24）中分類2401分類コード(食事の種類)3
+                        strSQL += ",J200405 = '" & SqlText(If(w中分類2401.Trim <> "", Mid(w中分類2401, 5, 2), "")) & "'"                        ''（24）中分類2401分類コード(技法)4
                         If 生年月日.Trim <> "" And w中分類2401.Trim <> "" Then
                             strSQL += ",J204005 = '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlText(w中分類2401.Trim) & "'")) & "'"
                         Else
@@ -447,9 +447,9 @@ Partial Public Class FPDCLASSjH30
                         strSQL += ",J204805 = " & Val(wb全年度(46))                                                                 ''（24）中分類都道府県補助額5
                         ' The sixth 2x block reads REC=02 indexes 47 to 53.
                         strSQL += ",J200106 = '" & SqlText(wb全年度(47)) & "'"                                            ''（25）中分類2501分類コード(連番)1
-                        strSQL += ",J200206 = '" & SqlText(If(w中分類2501.Trim <> "", w中分類2501.Substring(0, 2), "")) & "'"                        ''（25）中分類2501分類コード(小分類)2
-                        strSQL += ",J200306 = '" & SqlText(If(w中分類2501.Trim <> "", w中分類2501.Substring(2, 2), "")) & "'"                        ''（25）中分類2501分類コード(食事の種類)3
-                        strSQL += ",J200406 = '" & SqlText(If(w中分類2501.Trim <> "", w中分類2501.Substring(4, 2), "")) & "'"                        ''（25）中分類2501分類コード(技法)4
+                        strSQL += ",J200206 = '" & SqlText(If(w中分類2501.Trim <> "", Mid(w中分類2501, 1, 2), "")) & "'"                        ''（25）中分類2501分類コード(小分類)2
+                        strSQL += ",J200306 = '" & SqlText(If(w中分類2501.Trim <> "", Mid(w中分類2501, 3, 2), "")) & "'"                        ''（25）中分類2501分類コード(食事の種類)3
+                        strSQL += ",J200406 = '" & SqlText(If(w中分類2501.Trim <> "", Mid(w中分類2501, 5, 2), "")) & "'"                        ''（25）中分類2501分類コード(技法)4
                         If 生年月日.Trim <> "" And w中分類2501.Trim <> "" Then
                             strSQL += ",J204006 = '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlText(w中分類2501.Trim) & "'")) & "'"
                         Else
@@ -464,9 +464,9 @@ Partial Public Class FPDCLASSjH30
                         strSQL += ",J204806 = " & Val(wb全年度(53))                                                                 ''（25）中分類都道府県補助額6
                         ' The seventh 2x block reads REC=02 indexes 54 to 60.
                         strSQL += ",J200107 = '" & SqlText(wb全年度(54)) & "'"                                            ''（26）中分類2601分類コード(連番)1
-                        strSQL += ",J200207 = '" & SqlText(If(w中分類2601.Trim <> "", w中分類2601.Substring(0, 2), "")) & "'"                        ''（26）中分類2601分類コード(小分類)2
-                        strSQL += ",J200307 = '" & SqlText(If(w中分類2601.Trim <> "", w中分類2601.Substring(2, 2), "")) & "'"                        ''（26）中分類2601分類コード(食事の種類)3
-                        strSQL += ",J200407 = '" & SqlText(If(w中分類2601.Trim <> "", w中分類2601.Substring(4, 2), "")) & "'"                        ''（26）中分類2601分類コード(技法)4
+                        strSQL += ",J200207 = '" & SqlText(If(w中分類2601.Trim <> "", Mid(w中分類2601, 1, 2), "")) & "'"                        ''（26）中分類2601分類コード(小分類)2
+                        strSQL += ",J200307 = '" & SqlText(If(w中分類2601.Trim <> "", Mid(w中分類2601, 3, 2), "")) & "'"                        ''（26）中分類2601分類コード(食事の種類)3
+                        strSQL += ",J200407 = '" & SqlText(If(w中分類2601.Trim <> "", Mid(w中分類2601, 5, 2), "")) & "'"                        ''（26）中分類2601分類コード(技法)4
                         If 生年月日.Trim <> "" And w中分類2601.Trim <> "" Then
                             strSQL += ",J204007 = '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlText(w中分類2601.Trim) & "'")) & "'"
                         Else
@@ -482,9 +482,9 @@ Partial Public Class FPDCLASSjH30
                         ' The eighth 2x block reads REC=02 indexes 61 to 67, the highest index the
                         ' REC=02 array must have.
                         strSQL += ",J200108 = '" & SqlText(wb全年度(61)) & "'"                                            ''（27）中分類2701分類コード(連番)1
-                        strSQL += ",J200208 = '" & SqlText(If(w中分類2701.Trim <> "", w中分類2701.Substring(0, 2), "")) & "'"                        ''（27）中分類2701分類コード(小分類)2
-                        strSQL += ",J200308 = '" & SqlText(If(w中分類2701.Trim <> "", w中分類2701.Substring(2, 2), "")) & "'"                        ''（27）中分類2701分類コード(食事の種類)3
-                        strSQL += ",J200408 = '" & SqlText(If(w中分類2701.Trim <> "", w中分類2701.Substring(4, 2), "")) & "'"                        ''（27）中分類2701分類コード(技法)4
+                        strSQL += ",J200208 = '" & SqlText(If(w中分類2701.Trim <> "", Mid(w中分類2701, 1, 2), "")) & "'"                        ''（27）中分類2701分類コード(小分類)2
+                        strSQL += ",J200308 = '" & SqlText(If(w中分類2701.Trim <> "", Mid(w中分類2701, 3, 2), "")) & "'"                        ''（27）中分類2701分類コード(食事の種類)3
+                        strSQL += ",J200408 = '" & SqlText(If(w中分類2701.Trim <> "", Mid(w中分類2701, 5, 2), "")) & "'"                        ''（27）中分類2701分類コード(技法)4
                         If 生年月日.Trim <> "" And w中分類2701.Trim <> "" Then
                             strSQL += ",J204008 = '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlText(w中分類2701.Trim) & "'")) & "'"
                         Else
@@ -500,9 +500,9 @@ Partial Public Class FPDCLASSjH30
                         ' The ninth 2x block, columns J2xx09, comes from indexes 0 to 6 of the
                         ' REC=03 array, not from the REC=02 array used for blocks one to eight.
                         strSQL += ",J200109 = '" & SqlText(w小分類2001(0)) & "'"                                            ''（27）中分類1901分類コード(連番)1
-                        strSQL += ",J200209 = '" & SqlText(If(w任意入力主保険者名.Trim <> "", w任意入力主保険者名.Substring(0, 2), "")) & "'"        ''（27）中分類1901分類コード(小分類)2
-                        strSQL += ",J200309 = '" & SqlText(If(w任意入力主保険者名.Trim <> "", w任意入力主保険者名.Substring(2, 2), "")) & "'"        ''（27）中分類1901分類コード(食事の種類)3
-                        strSQL += ",J200409 = '" & SqlText(If(w任意入力主保険者名.Trim <> "", w任意入力主保険者名.Substring(4, 2), "")) & "'"        ''（27）中分類1901分類コード(技法)4
+                        strSQL += ",J200209 = '" & SqlText(If(w任意入力主保険者名.Trim <> "", Mid(w任意入力主保険者名, 1, 2), "")) & "'"        ''（27）中分類1901分類コード(小分類)2
+                        strSQL += ",J200309 = '" & SqlText(If(w任意入力主保険者名.Trim <> "", Mid(w任意入力主保険者名, 3, 2), "")) & "'"        ''（27）中分類1901分類コード(食事の種類)3
+                        strSQL += ",J200409 = '" & SqlText(If(w任意入力主保険者名.Trim <> "", Mid(w任意入力主保険者名, 5, 2), "")) & "'"        ''（27）中分類1901分類コード(技法)4
                         If 生年月日.Trim <> "" And w任意入力主保険者名.Trim <> "" Then
                             strSQL += ",J204009 = '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlText(w任意入力主保険者名.Trim) & "'")) & "'"
                         Else
@@ -806,9 +806,9 @@ Partial Public Class FPDCLASSjH30
                             strSQL += "," & Val(JISYFDW2(17, i))                                                     ''（10）経費総額
                             strSQL += "," & Val(JISYFDW2(18, i))                                                     ''（10-2）ＩＣＴ活用割合
                             strSQL += ", '" & SqlText(JISYFDW2(19, i)) & "'"                                                      ''（11）中分類1101分類コード(連番)1
-                            strSQL += ",'" & SqlText(If(w中分類1101.Trim <> "", w中分類1101.Substring(0, 2), "")) & "'"                          ''（11）中分類1101分類コード(小分類)2
-                            strSQL += ",'" & SqlText(If(w中分類1101.Trim <> "", w中分類1101.Substring(2, 2), "")) & "'"                          ''（11）中分類1101分類コード(食事の種類)3
-                            strSQL += ",'" & SqlText(If(w中分類1101.Trim <> "", w中分類1101.Substring(4, 2), "")) & "'"                          ''（11）中分類1101分類コード(技法)4
+                            strSQL += ",'" & SqlText(If(w中分類1101.Trim <> "", Mid(w中分類1101, 1, 2), "")) & "'"                          ''（11）中分類1101分類コード(小分類)2
+                            strSQL += ",'" & SqlText(If(w中分類1101.Trim <> "", Mid(w中分類1101, 3, 2), "")) & "'"                          ''（11）中分類1101分類コード(食事の種類)3
+                            strSQL += ",'" & SqlText(If(w中分類1101.Trim <> "", Mid(w中分類1101, 5, 2), "")) & "'"                          ''（11）中分類1101分類コード(技法)4
                             ' Same lookup rule as at 107: a blank code stores '' and Refer is not
                             ' called.
                             If 生年月日.Trim <> "" And w中分類1101.Trim <> "" Then
@@ -823,9 +823,9 @@ Partial Public Class FPDCLASSjH30
                             strSQL += "," & Val(JISYFDW2(24, i))                                                     ''（11）中分類補助金額1
                             strSQL += "," & Val(JISYFDW2(25, i))                                                     ''（11）中分類都道府県補助額1
                             strSQL += ", '" & SqlText(JISYFDW2(26, i)) & "'"                                                      ''（12）中分類1201分類コード(連番)1
-                            strSQL += ",'" & SqlText(If(w中分類1201.Trim <> "", w中分類1201.Substring(0, 2), "")) & "'"                          ''（12）中分類1201分類コード(小分類)2
-                            strSQL += ",'" & SqlText(If(w中分類1201.Trim <> "", w中分類1201.Substring(2, 2), "")) & "'"                          ''（12）中分類1201分類コード(食事の種類)3
-                            strSQL += ",'" & SqlText(If(w中分類1201.Trim <> "", w中分類1201.Substring(4, 2), "")) & "'"                          ''（12）中分類1201分類コード(技法)4
+                            strSQL += ",'" & SqlText(If(w中分類1201.Trim <> "", Mid(w中分類1201, 1, 2), "")) & "'"                          ''（12）中分類1201分類コード(小分類)2
+                            strSQL += ",'" & SqlText(If(w中分類1201.Trim <> "", Mid(w中分類1201, 3, 2), "")) & "'"                          ''（12）中分類1201分類コード(食事の種類)3
+                            strSQL += ",'" & SqlText(If(w中分類1201.Trim <> "", Mid(w中分類1201, 5, 2), "")) & "'"                          ''（12）中分類1201分類コード(技法)4
                             If 生年月日.Trim <> "" And w中分類1201.Trim <> "" Then
                                 strSQL += ", '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlText(w中分類1201.Trim) & "'")) & "'"
                             Else
@@ -838,9 +838,9 @@ Partial Public Class FPDCLASSjH30
                             strSQL += "," & Val(JISYFDW2(31, i))                                                     ''（12）中分類補助金額2
                             strSQL += "," & Val(JISYFDW2(32, i))                                                     ''（12）中分類都道府県補助額2
                             strSQL += ", '" & SqlText(JISYFDW2(33, i)) & "'"                                                      ''（13）中分類1301分類コード(連番)1
-                            strSQL += ",'" & SqlText(If(w中分類1301.Trim <> "", w中分類1301.Substring(0, 2), "")) & "'"                          ''（13）中分類1301分類コード(小分類)2
-                            strSQL += ",'" & SqlText(If(w中分類1301.Trim <> "", w中分類1301.Substring(2, 2), "")) & "'"                          ''（13）中分類1301分類コード(食事の種類)3
-                            strSQL += ",'" & SqlText(If(w中分類1301.Trim <> "", w中分類1301.Substring(4, 2), "")) & "'"                          ''（13）中分類1301分類コード(技法)4
+                            strSQL += ",'" & SqlText(If(w中分類1301.Trim <> "", Mid(w中分類1301, 1, 2), "")) & "'"                          ''（13）中分類1301分類コード(小分類)2
+                            strSQL += ",'" & SqlText(If(w中分類1301.Trim <> "", Mid(w中分類1301, 3, 2), "")) & "'"                          ''（13）中分類1301分類コード(食事の種類)3
+                            strSQL += ",'" & SqlText(If(w中分類1301.Trim <> "", Mid(w中分類1301, 5, 2), "")) & "'"                          ''（13）中分類1301分類コード(技法)4
                             If 生年月日.Trim <> "" And w中分類1301.Trim <> "" Then
                                 strSQL += ", '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlText(w中分類1301.Trim) & "'")) & "'"
                             Else
@@ -853,9 +853,9 @@ Partial Public Class FPDCLASSjH30
                             strSQL += "," & Val(JISYFDW2(38, i))                                                     ''（13）中分類補助金額3
                             strSQL += "," & Val(JISYFDW2(39, i))                                                     ''（13）中分類都道府県補助額3
                             strSQL += ", '" & SqlText(JISYFDW2(40, i)) & "'"                                                      ''（14）中分類1401分類コード(連番)1
-                            strSQL += ",'" & SqlText(If(w中分類1401.Trim <> "", w中分類1401.Substring(0, 2), "")) & "'"                          ''（14）中分類1401分類コード(小分類)2
-                            strSQL += ",'" & SqlText(If(w中分類1401.Trim <> "", w中分類1401.Substring(2, 2), "")) & "'"                          ''（14）中分類1401分類コード(食事の種類)3
-                            strSQL += ",'" & SqlText(If(w中分類1401.Trim <> "", w中分類1401.Substring(4, 2), "")) & "'"                          ''（14）中分類1401分類コード(技法)4
+                            strSQL += ",'" & SqlText(If(w中分類1401.Trim <> "", Mid(w中分類1401, 1, 2), "")) & "'"                          ''（14）中分類1401分類コード(小分類)2
+                            strSQL += ",'" & SqlText(If(w中分類1401.Trim <> "", Mid(w中分類1401, 3, 2), "")) & "'"                          ''（14）中分類1401分類コード(食事の種類)3
+                            strSQL += ",'" & SqlText(If(w中分類1401.Trim <> "", Mid(w中分類1401, 5, 2), "")) & "'"                          ''（14）中分類1401分類コード(技法)4
                             If 生年月日.Trim <> "" And w中分類1401.Trim <> "" Then
                                 strSQL += ", '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlText(w中分類1401.Trim) & "'")) & "'"
                             Else
@@ -868,9 +868,9 @@ Partial Public Class FPDCLASSjH30
                             strSQL += "," & Val(JISYFDW2(45, i))                                                     ''（14）中分類補助金額4
                             strSQL += "," & Val(JISYFDW2(46, i))                                                     ''（14）中分類都道府県補助額4
                             strSQL += ", '" & SqlText(JISYFDW2(47, i)) & "'"                                                      ''（15）中分類1501分類コード(連番)1
-                            strSQL += ",'" & SqlText(If(w中分類1501.Trim <> "", w中分類1501.Substring(0, 2), "")) & "'"                          ''（15）中分類1501分類コード(小分類)2
-                            strSQL += ",'" & SqlText(If(w中分類1501.Trim <> "", w中分類1501.Substring(2, 2), "")) & "'"                          ''（15）中分類1501分類コード(食事の種類)3
-                            strSQL += ",'" & SqlText(If(w中分類1501.Trim <> "", w中分類1501.Substring(4, 2), "")) & "'"                          ''（15）中分類1501分類コード(技法)4
+                            strSQL += ",'" & SqlText(If(w中分類1501.Trim <> "", Mid(w中分類1501, 1, 2), "")) & "'"                          ''（15）中分類1501分類コード(小分類)2
+                            strSQL += ",'" & SqlText(If(w中分類1501.Trim <> "", Mid(w中分類1501, 3, 2), "")) & "'"                          ''（15）中分類1501分類コード(食事の種類)3
+                            strSQL += ",'" & SqlText(If(w中分類1501.Trim <> "", Mid(w中分類1501, 5, 2), "")) & "'"                          ''（15）中分類1501分類コード(技法)4
                             If 生年月日.Trim <> "" And w中分類1501.Trim <> "" Then
                                 strSQL += ", '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlText(w中分類1501.Trim) & "'")) & "'"
                             Else
@@ -883,9 +883,9 @@ Partial Public Class FPDCLASSjH30
                             strSQL += "," & Val(JISYFDW2(52, i))                                                     ''（15）中分類補助金額5
                             strSQL += "," & Val(JISYFDW2(53, i))                                                     ''（15）中分類都道府県補助額5
                             strSQL += ", '" & SqlText(JISYFDW2(54, i)) & "'"                                                      ''（16）中分類1601分類コード(連番)1
-                            strSQL += ",'" & SqlText(If(w中分類1601.Trim <> "", w中分類1601.Substring(0, 2), "")) & "'"                          ''（16）中分類1601分類コード(小分類)2
-                            strSQL += ",'" & SqlText(If(w中分類1601.Trim <> "", w中分類1601.Substring(2, 2), "")) & "'"                          ''（16）中分類1601分類コード(食事の種類)3
-                            strSQL += ",'" & SqlText(If(w中分類1601.Trim <> "", w中分類1601.Substring(4, 2), "")) & "'"                          ''（16）中分類1601分類コード(技法)4
+                            strSQL += ",'" & SqlText(If(w中分類1601.Trim <> "", Mid(w中分類1601, 1, 2), "")) & "'"                          ''（16）中分類1601分類コード(小分類)2
+                            strSQL += ",'" & SqlText(If(w中分類1601.Trim <> "", Mid(w中分類1601, 3, 2), "")) & "'"                          ''（16）中分類1601分類コード(食事の種類)3
+                            strSQL += ",'" & SqlText(If(w中分類1601.Trim <> "", Mid(w中分類1601, 5, 2), "")) & "'"                          ''（16）中分類1601分類コード(技法)4
                             If 生年月日.Trim <> "" And w中分類1601.Trim <> "" Then
                                 strSQL += ", '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlText(w中分類1601.Trim) & "'")) & "'"
                             Else
@@ -898,9 +898,9 @@ Partial Public Class FPDCLASSjH30
                             strSQL += "," & Val(JISYFDW2(59, i))                                                     ''（16）中分類補助金額6
                             strSQL += "," & Val(JISYFDW2(60, i))                                                     ''（16）中分類都道府県補助額6
                             strSQL += ", '" & SqlText(JISYFDW2(61, i)) & "'"                                                      ''（17）中分類1701分類コード(連番)1
-                            strSQL += ",'" & SqlText(If(w中分類1701.Trim <> "", w中分類1701.Substring(0, 2), "")) & "'"                          ''（17）中分類1701分類コード(小分類)2
-                            strSQL += ",'" & SqlText(If(w中分類1701.Trim <> "", w中分類1701.Substring(2, 2), "")) & "'"                          ''（17）中分類1701分類コード(食事の種類)3
-                            strSQL += ",'" & SqlText(If(w中分類1701.Trim <> "", w中分類1701.Substring(4, 2), "")) & "'"                          ''（17）中分類1701分類コード(技法)4
+                            strSQL += ",'" & SqlText(If(w中分類1701.Trim <> "", Mid(w中分類1701, 1, 2), "")) & "'"                          ''（17）中分類1701分類コード(小分類)2
+                            strSQL += ",'" & SqlText(If(w中分類1701.Trim <> "", Mid(w中分類1701, 3, 2), "")) & "'"                          ''（17）中分類1701分類コード(食事の種類)3
+                            strSQL += ",'" & SqlText(If(w中分類1701.Trim <> "", Mid(w中分類1701, 5, 2), "")) & "'"                          ''（17）中分類1701分類コード(技法)4
                             If 生年月日.Trim <> "" And w中分類1701.Trim <> "" Then
                                 strSQL += ", '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlText(w中分類1701.Trim) & "'")) & "'"
                             Else
@@ -913,9 +913,9 @@ Partial Public Class FPDCLASSjH30
                             strSQL += "," & Val(JISYFDW2(66, i))                                                     ''（17）中分類補助金額7
                             strSQL += "," & Val(JISYFDW2(67, i))                                                     ''（17）中分類都道府県補助額7
                             strSQL += ", '" & SqlText(JISYFDW2(68, i)) & "'"                                                      ''（18）中分類1801分類コード(連番)1
-                            strSQL += ",'" & SqlText(If(w中分類1801.Trim <> "", w中分類1801.Substring(0, 2), "")) & "'"                          ''（18）中分類1801分類コード(小分類)2
-                            strSQL += ",'" & SqlText(If(w中分類1801.Trim <> "", w中分類1801.Substring(2, 2), "")) & "'"                          ''（18）中分類1801分類コード(食事の種類)3
-                            strSQL += ",'" & SqlText(If(w中分類1801.Trim <> "", w中分類1801.Substring(4, 2), "")) & "'"                          ''（18）中分類1801分類コード(技法)4
+                            strSQL += ",'" & SqlText(If(w中分類1801.Trim <> "", Mid(w中分類1801, 1, 2), "")) & "'"                          ''（18）中分類1801分類コード(小分類)2
+                            strSQL += ",'" & SqlText(If(w中分類1801.Trim <> "", Mid(w中分類1801, 3, 2), "")) & "'"                          ''（18）中分類1801分類コード(食事の種類)3
+                            strSQL += ",'" & SqlText(If(w中分類1801.Trim <> "", Mid(w中分類1801, 5, 2), "")) & "'"                          ''（18）中分類1801分類コード(技法)4
                             If 生年月日.Trim <> "" And w中分類1801.Trim <> "" Then
                                 strSQL += ", '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlText(w中分類1801.Trim) & "'")) & "'"
                             Else
@@ -928,9 +928,9 @@ Partial Public Class FPDCLASSjH30
                             strSQL += "," & Val(JISYFDW2(73, i))                                                     ''（18）中分類補助金額8
                             strSQL += "," & Val(JISYFDW2(74, i))                                                     ''（18）中分類都道府県補助額8
                             strSQL += ", '" & SqlText(JISYFDW2(75, i)) & "'"                                                      ''（19）中分類1901分類コード(連番)1
-                            strSQL += ",'" & SqlText(If(w中分類1901.Trim <> "", w中分類1901.Substring(0, 2), "")) & "'"                          ''（19）中分類1901分類コード(小分類)2
-                            strSQL += ",'" & SqlText(If(w中分類1901.Trim <> "", w中分類1901.Substring(2, 2), "")) & "'"                          ''（19）中分類1901分類コード(食事の種類)3
-                            strSQL += ",'" & SqlText(If(w中分類1901.Trim <> "", w中分類1901.Substring(4, 2), "")) & "'"                          ''（19）中分類1901分類コード(技法)4
+                            strSQL += ",'" & SqlText(If(w中分類1901.Trim <> "", Mid(w中分類1901, 1, 2), "")) & "'"                          ''（19）中分類1901分類コード(小分類)2
+                            strSQL += ",'" & SqlText(If(w中分類1901.Trim <> "", Mid(w中分類1901, 3, 2), "")) & "'"                          ''（19）中分類1901分類コード(食事の種類)3
+                            strSQL += ",'" & SqlText(If(w中分類1901.Trim <> "", Mid(w中分類1901, 5, 2), "")) & "'"                          ''（19）中分類1901分類コード(技法)4
                             If 生年月日.Trim <> "" And w中分類1901.Trim <> "" Then
                                 strSQL += ", '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlText(w中分類1901.Trim) & "'")) & "'"
                             Else
@@ -956,9 +956,9 @@ Partial Public Class FPDCLASSjH30
                             strSQL += "," & Val(wb全年度(10))                       ''（20）その他食料
                             strSQL += "," & Val(wb全年度(11))                      ''（20-2）その他食料
                             strSQL += ", '" & SqlText(wb全年度(12)) & "'"                      ''（20）中分類2001分類コード(連番)1
-                            strSQL += ",'" & SqlText(If(w中分類2001.Trim <> "", w中分類2001.Substring(0, 2), "")) & "'"                     ''（20）中分類2001分類コード(小分類)2
-                            strSQL += ",'" & SqlText(If(w中分類2001.Trim <> "", w中分類2001.Substring(2, 2), "")) & "'"                     ''（20）中分類2001分類コード(食事の種類)3
-                            strSQL += ",'" & SqlText(If(w中分類2001.Trim <> "", w中分類2001.Substring(4, 2), "")) & "'"                     ''（20）中分類2001分類コード(技法)4
+                            strSQL += ",'" & SqlText(If(w中分類2001.Trim <> "", Mid(w中分類2001, 1, 2), "")) & "'"                     ''（20）中分類2001分類コード(小分類)2
+                            strSQL += ",'" & SqlText(If(w中分類2001.Trim <> "", Mid(w中分類2001, 3, 2), "")) & "'"                     ''（20）中分類2001分類コード(食事の種類)3
+                            strSQL += ",'" & SqlText(If(w中分類2001.Trim <> "", Mid(w中分類2001, 5, 2), "")) & "'"                     ''（20）中分類2001分類コード(技法)4
                             If 生年月日.Trim <> "" And w中分類2001.Trim <> "" Then
                                 strSQL += ", '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlText(w中分類2001.Trim) & "'")) & "'"
                             Else
@@ -972,9 +972,9 @@ Partial Public Class FPDCLASSjH30
                             strSQL += "," & Val(wb全年度(17))                      ''（20）中分類補助金額1
                             strSQL += "," & Val(wb全年度(18))                      ''（20）中分類都道府県補助額1
                             strSQL += ", '" & SqlText(wb全年度(19)) & "'"                      ''（21）中分類2101分類コード(連番)1
-                            strSQL += ",'" & SqlText(If(w中分類2101.Trim <> "", w中分類2101.Substring(0, 2), "")) & "'"                     ''（21）中分類2101分類コード(小分類)2
-                            strSQL += ",'" & SqlText(If(w中分類2101.Trim <> "", w中分類2101.Substring(2, 2), "")) & "'"                     ''（21）中分類2101分類コード(食事の種類)3
-                            strSQL += ",'" & SqlText(If(w中分類2101.Trim <> "", w中分類2101.Substring(4, 2), "")) & "'"                     ''（21）中分類2101分類コード(技法)4
+                            strSQL += ",'" & SqlText(If(w中分類2101.Trim <> "", Mid(w中分類2101, 1, 2), "")) & "'"                     ''（21）中分類2101分類コード(小分類)2
+                            strSQL += ",'" & SqlText(If(w中分類2101.Trim <> "", Mid(w中分類2101, 3, 2), "")) & "'"                     ''（21）中分類2101分類コード(食事の種類)3
+                            strSQL += ",'" & SqlText(If(w中分類2101.Trim <> "", Mid(w中分類2101, 5, 2), "")) & "'"                     ''（21）中分類2101分類コード(技法)4
                             If 生年月日.Trim <> "" And w中分類2101.Trim <> "" Then
                                 strSQL += ", '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlText(w中分類2101.Trim) & "'")) & "'"
                             Else
@@ -988,9 +988,9 @@ Partial Public Class FPDCLASSjH30
                             strSQL += "," & Val(wb全年度(24))                      ''（21）中分類補助金額2
                             strSQL += "," & Val(wb全年度(25))                      ''（21）中分類都道府県補助額2
                             strSQL += ", '" & SqlText(wb全年度(26)) & "'"                      ''（22）中分類2201分類コード(連番)1
-                            strSQL += ",'" & SqlText(If(w中分類2201.Trim <> "", w中分類2201.Substring(0, 2), "")) & "'"                     ''（22）中分類2201分類コード(小分類)2
-                            strSQL += ",'" & SqlText(If(w中分類2201.Trim <> "", w中分類2201.Substring(2, 2), "")) & "'"                     ''（22）中分類2201分類コード(食事の種類)3
-                            strSQL += ",'" & SqlText(If(w中分類2201.Trim <> "", w中分類2201.Substring(4, 2), "")) & "'"                     ''（22）中分類2201分類コード(技法)4
+                            strSQL += ",'" & SqlText(If(w中分類2201.Trim <> "", Mid(w中分類2201, 1, 2), "")) & "'"                     ''（22）中分類2201分類コード(小分類)2
+                            strSQL += ",'" & SqlText(If(w中分類2201.Trim <> "", Mid(w中分類2201, 3, 2), "")) & "'"                     ''（22）中分類2201分類コード(食事の種類)3
+                            strSQL += ",'" & SqlText(If(w中分類2201.Trim <> "", Mid(w中分類2201, 5, 2), "")) & "'"                     ''（22）中分類2201分類コード(技法)4
                             If 生年月日.Trim <> "" And w中分類2201.Trim <> "" Then
                                 strSQL += ", '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlText(w中分類2201.Trim) & "'")) & "'"
                             Else
@@ -1004,9 +1004,9 @@ Partial Public Class FPDCLASSjH30
                             strSQL += "," & Val(wb全年度(31))                      ''（22）中分類補助金額3
                             strSQL += "," & Val(wb全年度(32))                      ''（22）中分類都道府県補助額3
                             strSQL += ", '" & SqlText(wb全年度(33)) & "'"                      ''（23）中分類2301分類コード(連番)1
-                            strSQL += ",'" & SqlText(If(w中分類2301.Trim <> "", w中分類2301.Substring(0, 2), "")) & "'"                     ''（23）中分類2301分類コード(小分類)2
-                            strSQL += ",'" & SqlText(If(w中分類2301.Trim <> "", w中分類2301.Substring(2, 2), "")) & "'"                     ''（23）中分類2301分類コード(食事の種類)3
-                            strSQL += ",'" & SqlText(If(w中分類2301.Trim <> "", w中分類2301.Substring(4, 2), "")) & "'"                     ''（23）中分類2301分類コード(技法)4
+                            strSQL += ",'" & SqlText(If(w中分類2301.Trim <> "", Mid(w中分類2301, 1, 2), "")) & "'"                     ''（23）中分類2301分類コード(小分類)2
+                            strSQL += ",'" & SqlText(If(w中分類2301.Trim <> "", Mid(w中分類2301, 3, 2), "")) & "'"                     ''（23）中分類2301分類コード(食事の種類)3
+                            strSQL += ",'" & SqlText(If(w中分類2301.Trim <> "", Mid(w中分類2301, 5, 2), "")) & "'"                     ''（23）中分類2301分類コード(技法)4
                             If 生年月日.Trim <> "" And w中分類2301.Trim <> "" Then
                                 strSQL += ", '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlText(w中分類2301.Trim) & "'")) & "'"
                             Else
@@ -1020,9 +1020,9 @@ Partial Public Class FPDCLASSjH30
                             strSQL += "," & Val(wb全年度(38))                      ''（23）中分類補助金額4
                             strSQL += "," & Val(wb全年度(39))                      ''（23）中分類都道府県補助額4
                             strSQL += ", '" & SqlText(wb全年度(40)) & "'"                      ''（24）中分類2401分類コード(連番)1
-                            strSQL += ",'" & SqlText(If(w中分類2401.Trim <> "", w中分類2401.Substring(0, 2), "")) & "'"                     ''（24）中分類2401分類コード(小分類)2
-                            strSQL += ",'" & SqlText(If(w中分類2401.Trim <> "", w中分類2401.Substring(2, 2), "")) & "'"                     ''（24）中分類2401分類コード(食事の種類)3
-                            strSQL += ",'" & SqlText(If(w中分類2401.Trim <> "", w中分類2401.Substring(4, 2), "")) & "'"                     ''（24）中分類2401分類コード(技法)4
+                            strSQL += ",'" & SqlText(If(w中分類2401.Trim <> "", Mid(w中分類2401, 1, 2), "")) & "'"                     ''（24）中分類2401分類コード(小分類)2
+                            strSQL += ",'" & SqlText(If(w中分類2401.Trim <> "", Mid(w中分類2401, 3, 2), "")) & "'"                     ''（24）中分類2401分類コード(食事の種類)3
+                            strSQL += ",'" & SqlText(If(w中分類2401.Trim <> "", Mid(w中分類2401, 5, 2), "")) & "'"                     ''（24）中分類2401分類コード(技法)4
                             If 生年月日.Trim <> "" And w中分類2401.Trim <> "" Then
                                 strSQL += ", '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlText(w中分類2401.Trim) & "'")) & "'"
                             Else
@@ -1036,9 +1036,9 @@ Partial Public Class FPDCLASSjH30
                             strSQL += "," & Val(wb全年度(45))                      ''（24）中分類補助金額5
                             strSQL += "," & Val(wb全年度(46))                      ''（24）中分類都道府県補助額5
                             strSQL += ", '" & SqlText(wb全年度(47)) & "'"                      ''（25）中分類2501分類コード(連番)1
-                            strSQL += ",'" & SqlText(If(w中分類2501.Trim <> "", w中分類2501.Substring(0, 2), "")) & "'"                     ''（25）中分類2501分類コード(小分類)2
-                            strSQL += ",'" & SqlText(If(w中分類2501.Trim <> "", w中分類2501.Substring(2, 2), "")) & "'"                     ''（25）中分類2501分類コード(食事の種類)3
-                            strSQL += ",'" & SqlText(If(w中分類2501.Trim <> "", w中分類2501.Substring(4, 2), "")) & "'"                     ''（25）中分類2501分類コード(技法)4
+                            strSQL += ",'" & SqlText(If(w中分類2501.Trim <> "", Mid(w中分類2501, 1, 2), "")) & "'"                     ''（25）中分類2501分類コード(小分類)2
+                            strSQL += ",'" & SqlText(If(w中分類2501.Trim <> "", Mid(w中分類2501, 3, 2), "")) & "'"                     ''（25）中分類2501分類コード(食事の種類)3
+                            strSQL += ",'" & SqlText(If(w中分類2501.Trim <> "", Mid(w中分類2501, 5, 2), "")) & "'"                     ''（25）中分類2501分類コード(技法)4
                             If 生年月日.Trim <> "" And w中分類2501.Trim <> "" Then
                                 strSQL += ", '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlText(w中分類2501.Trim) & "'")) & "'"
                             Else
@@ -1052,9 +1052,9 @@ Partial Public Class FPDCLASSjH30
                             strSQL += "," & Val(wb全年度(52))                      ''（25）中分類補助金額6
                             strSQL += "," & Val(wb全年度(53))                      ''（25）中分類都道府県補助額6
                             strSQL += ", '" & SqlText(wb全年度(54)) & "'"                      ''（26）中分類2601分類コード(連番)1
-                            strSQL += ",'" & SqlText(If(w中分類2601.Trim <> "", w中分類2601.Substring(0, 2), "")) & "'"                     ''（26）中分類2601分類コード(小分類)2
-                            strSQL += ",'" & SqlText(If(w中分類2601.Trim <> "", w中分類2601.Substring(2, 2), "")) & "'"                     ''（26）中分類2601分類コード(食事の種類)3
-                            strSQL += ",'" & SqlText(If(w中分類2601.Trim <> "", w中分類2601.Substring(4, 2), "")) & "'"                     ''（26）中分類2601分類コード(技法)4
+                            strSQL += ",'" & SqlText(If(w中分類2601.Trim <> "", Mid(w中分類2601, 1, 2), "")) & "'"                     ''（26）中分類2601分類コード(小分類)2
+                            strSQL += ",'" & SqlText(If(w中分類2601.Trim <> "", Mid(w中分類2601, 3, 2), "")) & "'"                     ''（26）中分類2601分類コード(食事の種類)3
+                            strSQL += ",'" & SqlText(If(w中分類2601.Trim <> "", Mid(w中分類2601, 5, 2), "")) & "'"                     ''（26）中分類2601分類コード(技法)4
                             If 生年月日.Trim <> "" And w中分類2601.Trim <> "" Then
                                 strSQL += ", '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlText(w中分類2601.Trim) & "'")) & "'"
                             Else
@@ -1068,9 +1068,9 @@ Partial Public Class FPDCLASSjH30
                             strSQL += "," & Val(wb全年度(59))                      ''（26）中分類補助金額7
                             strSQL += "," & Val(wb全年度(60))                      ''（26）中分類都道府県補助額7
                             strSQL += ", '" & SqlText(wb全年度(61)) & "'"                      ''（27）中分類2701分類コード(連番)1
-                            strSQL += ",'" & SqlText(If(w中分類2701.Trim <> "", w中分類2701.Substring(0, 2), "")) & "'"                     ''（27）中分類2701分類コード(小分類)2
-                            strSQL += ",'" & SqlText(If(w中分類2701.Trim <> "", w中分類2701.Substring(2, 2), "")) & "'"                     ''（27）中分類2701分類コード(食事の種類)3
-                            strSQL += ",'" & SqlText(If(w中分類2701.Trim <> "", w中分類2701.Substring(4, 2), "")) & "'"                     ''（27）中分類2701分類コード(技法)4
+                            strSQL += ",'" & SqlText(If(w中分類2701.Trim <> "", Mid(w中分類2701, 1, 2), "")) & "'"                     ''（27）中分類2701分類コード(小分類)2
+                            strSQL += ",'" & SqlText(If(w中分類2701.Trim <> "", Mid(w中分類2701, 3, 2), "")) & "'"                     ''（27）中分類2701分類コード(食事の種類)3
+                            strSQL += ",'" & SqlText(If(w中分類2701.Trim <> "", Mid(w中分類2701, 5, 2), "")) & "'"                     ''（27）中分類2701分類コード(技法)4
                             If 生年月日.Trim <> "" And w中分類2701.Trim <> "" Then
                                 strSQL += ", '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlText(w中分類2701.Trim) & "'")) & "'"
                             Else
@@ -1086,9 +1086,9 @@ Partial Public Class FPDCLASSjH30
                             ' The ninth 2x block again comes from the REC=03 array, matching the
                             ' UPDATE at 379 to 394.
                             strSQL += ", '" & SqlText(w小分類2001(0)) & "'"                     ''（27）中分類1901分類コード(連番)1
-                            strSQL += ",'" & SqlText(If(w任意入力主保険者名.Trim <> "", w任意入力主保険者名.Substring(0, 2), "")) & "'"                 ''（27）中分類1901分類コード(小分類)2
-                            strSQL += ",'" & SqlText(If(w任意入力主保険者名.Trim <> "", w任意入力主保険者名.Substring(2, 2), "")) & "'"                 ''（27）中分類1901分類コード(食事の種類)3
-                            strSQL += ",'" & SqlText(If(w任意入力主保険者名.Trim <> "", w任意入力主保険者名.Substring(4, 2), "")) & "'"                 ''（27）中分類1901分類コード(技法)4
+                            strSQL += ",'" & SqlText(If(w任意入力主保険者名.Trim <> "", Mid(w任意入力主保険者名, 1, 2), "")) & "'"                 ''（27）中分類1901分類コード(小分類)2
+                            strSQL += ",'" & SqlText(If(w任意入力主保険者名.Trim <> "", Mid(w任意入力主保険者名, 3, 2), "")) & "'"                 ''（27）中分類1901分類コード(食事の種類)3
+                            strSQL += ",'" & SqlText(If(w任意入力主保険者名.Trim <> "", Mid(w任意入力主保険者名, 5, 2), "")) & "'"                 ''（27）中分類1901分類コード(技法)4
                             If 生年月日.Trim <> "" And w任意入力主保険者名.Trim <> "" Then
                                 strSQL += ", '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlText(w任意入力主保険者名.Trim) & "'")) & "'"
                             Else

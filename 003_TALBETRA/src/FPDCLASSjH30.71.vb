@@ -85,9 +85,9 @@ Partial Public Class FPDCLASSjH30
                         aSQL = aSQL & ",J3031 = " & Val(JISYFDW2(19, ix))        ' 一時借入金の現在額その１他会計借入
 
                         aSQL = aSQL & ",J300101 = '" & SqlLiteralText(JISYFDW2(20, ix)) & "'"       '  会計名（都道府県１）
-                        aSQL = aSQL & ",J300201 = '" & SqlLiteralText(If(a従前更新用会計名.Trim <> "", a従前更新用会計名.Substring(0, 2), "")) & "'"       '  会計名通知識別（都道府県１）
-                        aSQL = aSQL & ",J300301 = '" & SqlLiteralText(If(a従前更新用会計名.Trim <> "", a従前更新用会計名.Substring(2, 2), "")) & "'"       '  会計名通知枝番（都道府県１）
-                        aSQL = aSQL & ",J300401 = '" & SqlLiteralText(If(a従前更新用会計名.Trim <> "", a従前更新用会計名.Substring(4, 2), "")) & "'"       '  会計名組織（都道府県１）
+                        aSQL = aSQL & ",J300201 = '" & SqlLiteralText(If(a従前更新用会計名.Trim <> "", Mid(a従前更新用会計名, 1, 2), "")) & "'"       '  会計名通知識別（都道府県１）
+                        aSQL = aSQL & ",J300301 = '" & SqlLiteralText(If(a従前更新用会計名.Trim <> "", Mid(a従前更新用会計名, 3, 2), "")) & "'"       '  会計名通知枝番（都道府県１）
+                        aSQL = aSQL & ",J300401 = '" & SqlLiteralText(If(a従前更新用会計名.Trim <> "", Mid(a従前更新用会計名, 5, 2), "")) & "'"       '  会計名組織（都道府県１）
                         If a履行年月.Trim <> "" And a従前更新用会計名.Trim <> "" Then
                             aSQL = aSQL & ",J304001 = '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & a作成年月日 & "' AND 区分=2 AND CD='" & SqlLiteralText(a従前更新用会計名.Trim) & "'")) & "'"       ' 会計名（取得時）（都道府県１）
                         Else
@@ -101,9 +101,9 @@ Partial Public Class FPDCLASSjH30
                         aSQL = aSQL & ",J304801 = " & Val(JISYFDW2(26, ix))       ' ２２の額に対する国庫補助額（都道府県１）
 
                         aSQL = aSQL & ",J300102 = '" & SqlLiteralText(JISYFDW2(27, ix)) & "'"       '  会計名（都道府県２）
-                        aSQL = aSQL & ",J300202 = '" & SqlLiteralText(If(b従前更新用会計名.Trim <> "", b従前更新用会計名.Substring(0, 2), "")) & "'"       '  会計名通知識別（都道府県２）
-                        aSQL = aSQL & ",J300302 = '" & SqlLiteralText(If(b従前更新用会計名.Trim <> "", b従前更新用会計名.Substring(2, 2), "")) & "'"       '  会計名通知枝番（都道府県２）
-                        aSQL = aSQL & ",J300402 = '" & SqlLiteralText(If(b従前更新用会計名.Trim <> "", b従前更新用会計名.Substring(4, 2), "")) & "'"       '  会計名組織（都道府県２）
+                        aSQL = aSQL & ",J300202 = '" & SqlLiteralText(If(b従前更新用会計名.Trim <> "", Mid(b従前更新用会計名, 1, 2), "")) & "'"       '  会計名通知識別（都道府県２）
+                        aSQL = aSQL & ",J300302 = '" & SqlLiteralText(If(b従前更新用会計名.Trim <> "", Mid(b従前更新用会計名, 3, 2), "")) & "'"       '  会計名通知枝番（都道府県２）
+                        aSQL = aSQL & ",J300402 = '" & SqlLiteralText(If(b従前更新用会計名.Trim <> "", Mid(b従前更新用会計名, 5, 2), "")) & "'"       '  会計名組織（都道府県２）
                         If a履行年月.Trim <> "" And b従前更新用会計名.Trim <> "" Then
                             aSQL = aSQL & ",J304002 = '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & a作成年月日 & "' AND 区分=2 AND CD='" & SqlLiteralText(b従前更新用会計名.Trim) & "'")) & "'"       ' 会計名（取得時）（都道府県２）
                         Else
@@ -117,9 +117,9 @@ Partial Public Class FPDCLASSjH30
                         aSQL = aSQL & ",J304802 = " & Val(JISYFDW2(33, ix))       ' ２２の額に対する国庫補助額（都道府県２）
 
                         aSQL = aSQL & ",J300103 = '" & SqlLiteralText(JISYFDW2(34, ix)) & "'"       '  会計名（都道府県３）
-                        aSQL = aSQL & ",J300203 = '" & SqlLiteralText(If(c従前更新用会計名.Trim <> "", c従前更新用会計名.Substring(0, 2), "")) & "'"       '  会計名通知識別（都道府県３）
-                        aSQL = aSQL & ",J300303 = '" & SqlLiteralText(If(c従前更新用会計名.Trim <> "", c従前更新用会計名.Substring(2, 2), "")) & "'"       '  会計名通知枝番（都道府県３）
-                        aSQL = aSQL & ",J300403 = '" & SqlLiteralText(If(c従前更新用会計名.Trim <> "", c従前更新用会計名.Substring(4, 2), "")) & "'"       '  会計名組織（都道府県３）
+                        aSQL = aSQL & ",J300203 = '" & SqlLiteralText(If(c従前更新用会計名.Trim <> "", Mid(c従前更新用会計名, 1, 2), "")) & "'"       '  会計名通知識別（都道府県３）
+                        aSQL = aSQL & ",J300303 = '" & SqlLiteralText(If(c従前更新用会計名.Trim <> "", Mid(c従前更新用会計名, 3, 2), "")) & "'"       '  会計名通知枝番（都道府県３）
+                        aSQL = aSQL & ",J300403 = '" & SqlLiteralText(If(c従前更新用会計名.Trim <> "", Mid(c従前更新用会計名, 5, 2), "")) & "'"       '  会計名組織（都道府県３）
                         If a履行年月.Trim <> "" And c従前更新用会計名.Trim <> "" Then
                             aSQL = aSQL & ",J304003 = '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & a作成年月日 & "' AND 区分=2 AND CD='" & SqlLiteralText(c従前更新用会計名.Trim) & "'")) & "'"       ' 会計名（取得時）（都道府県３）
                         Else
@@ -133,9 +133,9 @@ Partial Public Class FPDCLASSjH30
                         aSQL = aSQL & ",J304803 = " & Val(JISYFDW2(40, ix))       ' ２２の額に対する国庫補助額（都道府県３）
 
                         aSQL = aSQL & ",J300104 = '" & SqlLiteralText(JISYFDW2(41, ix)) & "'"       '  会計名（都道府県４）
-                        aSQL = aSQL & ",J300204 = '" & SqlLiteralText(If(d従前更新用会計名.Trim <> "", d従前更新用会計名.Substring(0, 2), "")) & "'"       '  会計名通知識別（都道府県４）
-                        aSQL = aSQL & ",J300304 = '" & SqlLiteralText(If(d従前更新用会計名.Trim <> "", d従前更新用会計名.Substring(2, 2), "")) & "'"       '  会計名通知枝番（都道府県４）
-                        aSQL = aSQL & ",J300404 = '" & SqlLiteralText(If(d従前更新用会計名.Trim <> "", d従前更新用会計名.Substring(4, 2), "")) & "'"       '  会計名組織（都道府県４）
+                        aSQL = aSQL & ",J300204 = '" & SqlLiteralText(If(d従前更新用会計名.Trim <> "", Mid(d従前更新用会計名, 1, 2), "")) & "'"       '  会計名通知識別（都道府県４）
+                        aSQL = aSQL & ",J300304 = '" & SqlLiteralText(If(d従前更新用会計名.Trim <> "", Mid(d従前更新用会計名, 3, 2), "")) & "'"       '  会計名通知枝番（都道府県４）
+                        aSQL = aSQL & ",J300404 = '" & SqlLiteralText(If(d従前更新用会計名.Trim <> "", Mid(d従前更新用会計名, 5, 2), "")) & "'"       '  会計名組織（都道府県４）
                         If a履行年月.Trim <> "" And d従前更新用会計名.Trim <> "" Then
                             aSQL = aSQL & ",J304004 = '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & a作成年月日 & "' AND 区分=2 AND CD='" & SqlLiteralText(d従前更新用会計名.Trim) & "'")) & "'"       ' 会計名（取得時）（都道府県４）
                         Else
@@ -149,9 +149,9 @@ Partial Public Class FPDCLASSjH30
                         aSQL = aSQL & ",J304804 = " & Val(JISYFDW2(47, ix))       ' ２２の額に対する国庫補助額（都道府県４）
 
                         aSQL = aSQL & ",J300105 = '" & SqlLiteralText(JISYFDW2(48, ix)) & "'"       '  会計名（都道府県５）
-                        aSQL = aSQL & ",J300205 = '" & SqlLiteralText(If(e従前更新用会計名.Trim <> "", e従前更新用会計名.Substring(0, 2), "")) & "'"       '  会計名通知識別（都道府県５）
-                        aSQL = aSQL & ",J300305 = '" & SqlLiteralText(If(e従前更新用会計名.Trim <> "", e従前更新用会計名.Substring(2, 2), "")) & "'"       '  会計名通知枝番（都道府県５）
-                        aSQL = aSQL & ",J300405 = '" & SqlLiteralText(If(e従前更新用会計名.Trim <> "", e従前更新用会計名.Substring(4, 2), "")) & "'"       '  会計名組織（都道府県５）
+                        aSQL = aSQL & ",J300205 = '" & SqlLiteralText(If(e従前更新用会計名.Trim <> "", Mid(e従前更新用会計名, 1, 2), "")) & "'"       '  会計名通知識別（都道府県５）
+                        aSQL = aSQL & ",J300305 = '" & SqlLiteralText(If(e従前更新用会計名.Trim <> "", Mid(e従前更新用会計名, 3, 2), "")) & "'"       '  会計名通知枝番（都道府県５）
+                        aSQL = aSQL & ",J300405 = '" & SqlLiteralText(If(e従前更新用会計名.Trim <> "", Mid(e従前更新用会計名, 5, 2), "")) & "'"       '  会計名組織（都道府県５）
                         If a履行年月.Trim <> "" And e従前更新用会計名.Trim <> "" Then
                             aSQL = aSQL & ",J304005 = '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & a作成年月日 & "' AND 区分=2 AND CD='" & SqlLiteralText(e従前更新用会計名.Trim) & "'")) & "'"       ' 会計名（取得時）（都道府県５）
                         Else
@@ -165,9 +165,9 @@ Partial Public Class FPDCLASSjH30
                         aSQL = aSQL & ",J304805 = " & Val(JISYFDW2(54, ix))       ' ２２の額に対する国庫補助額（都道府県５）
 
                         aSQL = aSQL & ",J300106 = '" & SqlLiteralText(JISYFDW2(55, ix)) & "'"       '  会計名（都道府県６）
-                        aSQL = aSQL & ",J300206 = '" & SqlLiteralText(If(f従前更新用会計名.Trim <> "", f従前更新用会計名.Substring(0, 2), "")) & "'"       '  会計名通知識別（都道府県６）
-                        aSQL = aSQL & ",J300306 = '" & SqlLiteralText(If(f従前更新用会計名.Trim <> "", f従前更新用会計名.Substring(2, 2), "")) & "'"       '  会計名通知枝番（都道府県６）
-                        aSQL = aSQL & ",J300406 = '" & SqlLiteralText(If(f従前更新用会計名.Trim <> "", f従前更新用会計名.Substring(4, 2), "")) & "'"       '  会計名組織（都道府県６）
+                        aSQL = aSQL & ",J300206 = '" & SqlLiteralText(If(f従前更新用会計名.Trim <> "", Mid(f従前更新用会計名, 1, 2), "")) & "'"       '  会計名通知識別（都道府県６）
+                        aSQL = aSQL & ",J300306 = '" & SqlLiteralText(If(f従前更新用会計名.Trim <> "", Mid(f従前更新用会計名, 3, 2), "")) & "'"       '  会計名通知枝番（都道府県６）
+                        aSQL = aSQL & ",J300406 = '" & SqlLiteralText(If(f従前更新用会計名.Trim <> "", Mid(f従前更新用会計名, 5, 2), "")) & "'"       '  会計名組織（都道府県６）
                         If a履行年月.Trim <> "" And f従前更新用会計名.Trim <> "" Then
                             aSQL = aSQL & ",J304006 = '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & a作成年月日 & "' AND 区分=2 AND CD='" & SqlLiteralText(f従前更新用会計名.Trim) & "'")) & "'"       ' 会計名（取得時）（都道府県６）
                         Else
@@ -181,9 +181,9 @@ Partial Public Class FPDCLASSjH30
                         aSQL = aSQL & ",J304806 = " & Val(JISYFDW2(61, ix))       ' ２２の額に対する国庫補助額（都道府県６）
 
                         aSQL = aSQL & ",J300107 = '" & SqlLiteralText(JISYFDW2(62, ix)) & "'"       '  会計名（都道府県７）
-                        aSQL = aSQL & ",J300207 = '" & SqlLiteralText(If(g従前更新用会計名.Trim <> "", g従前更新用会計名.Substring(0, 2), "")) & "'"       '  会計名通知識別（都道府県７）
-                        aSQL = aSQL & ",J300307 = '" & SqlLiteralText(If(g従前更新用会計名.Trim <> "", g従前更新用会計名.Substring(2, 2), "")) & "'"       '  会計名通知枝番（都道府県７）
-                        aSQL = aSQL & ",J300407 = '" & SqlLiteralText(If(g従前更新用会計名.Trim <> "", g従前更新用会計名.Substring(4, 2), "")) & "'"       '  会計名組織（都道府県７）
+                        aSQL = aSQL & ",J300207 = '" & SqlLiteralText(If(g従前更新用会計名.Trim <> "", Mid(g従前更新用会計名, 1, 2), "")) & "'"       '  会計名通知識別（都道府県７）
+                        aSQL = aSQL & ",J300307 = '" & SqlLiteralText(If(g従前更新用会計名.Trim <> "", Mid(g従前更新用会計名, 3, 2), "")) & "'"       '  会計名通知枝番（都道府県７）
+                        aSQL = aSQL & ",J300407 = '" & SqlLiteralText(If(g従前更新用会計名.Trim <> "", Mid(g従前更新用会計名, 5, 2), "")) & "'"       '  会計名組織（都道府県７）
                         If a履行年月.Trim <> "" And g従前更新用会計名.Trim <> "" Then
                             aSQL = aSQL & ",J304007 = '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & a作成年月日 & "' AND 区分=2 AND CD='" & SqlLiteralText(g従前更新用会計名.Trim) & "'")) & "'"       ' 会計名（取得時）（都道府県７）
                         Else
@@ -213,9 +213,9 @@ Partial Public Class FPDCLASSjH30
                         aSQL = aSQL & ",J4031 = " & Val(aREC05データ(11))
 
                         aSQL = aSQL & ",J400101 = '" & SqlLiteralText(aREC05データ(12)) & "'"
-                        aSQL = aSQL & ",J400201 = '" & SqlLiteralText(If(a市町村会計名.Trim <> "", a市町村会計名.Substring(0, 2), "")) & "'"
-                        aSQL = aSQL & ",J400301 = '" & SqlLiteralText(If(a市町村会計名.Trim <> "", a市町村会計名.Substring(2, 2), "")) & "'"
-                        aSQL = aSQL & ",J400401 = '" & SqlLiteralText(If(a市町村会計名.Trim <> "", a市町村会計名.Substring(4, 2), "")) & "'"
+                        aSQL = aSQL & ",J400201 = '" & SqlLiteralText(If(a市町村会計名.Trim <> "", Mid(a市町村会計名, 1, 2), "")) & "'"
+                        aSQL = aSQL & ",J400301 = '" & SqlLiteralText(If(a市町村会計名.Trim <> "", Mid(a市町村会計名, 3, 2), "")) & "'"
+                        aSQL = aSQL & ",J400401 = '" & SqlLiteralText(If(a市町村会計名.Trim <> "", Mid(a市町村会計名, 5, 2), "")) & "'"
                         If a履行年月.Trim <> "" And a市町村会計名.Trim <> "" Then
                             aSQL = aSQL & ",J404001 = '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & a作成年月日 & "' AND 区分=2 AND CD='" & SqlLiteralText(a市町村会計名.Trim) & "'")) & "'"
                         Else
@@ -229,9 +229,9 @@ Partial Public Class FPDCLASSjH30
                         aSQL = aSQL & ",J404801 = " & Val(aREC05データ(18))
 
                         aSQL = aSQL & ",J400102 = '" & SqlLiteralText(aREC05データ(19)) & "'"
-                        aSQL = aSQL & ",J400202 = '" & SqlLiteralText(If(b市町村会計名.Trim <> "", b市町村会計名.Substring(0, 2), "")) & "'"
-                        aSQL = aSQL & ",J400302 = '" & SqlLiteralText(If(b市町村会計名.Trim <> "", b市町村会計名.Substring(2, 2), "")) & "'"
-                        aSQL = aSQL & ",J400402 = '" & SqlLiteralText(If(b市町村会計名.Trim <> "", b市町村会計名.Substring(4, 2), "")) & "'"
+                        aSQL = aSQL & ",J400202 = '" & SqlLiteralText(If(b市町村会計名.Trim <> "", Mid(b市町村会計名, 1, 2), "")) & "'"
+                        aSQL = aSQL & ",J400302 = '" & SqlLiteralText(If(b市町村会計名.Trim <> "", Mid(b市町村会計名, 3, 2), "")) & "'"
+                        aSQL = aSQL & ",J400402 = '" & SqlLiteralText(If(b市町村会計名.Trim <> "", Mid(b市町村会計名, 5, 2), "")) & "'"
                         If a履行年月.Trim <> "" And b市町村会計名.Trim <> "" Then
                             aSQL = aSQL & ",J404002 = '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & a作成年月日 & "' AND 区分=2 AND CD='" & SqlLiteralText(b市町村会計名.Trim) & "'")) & "'"
                         Else
@@ -245,9 +245,9 @@ Partial Public Class FPDCLASSjH30
                         aSQL = aSQL & ",J404802 = " & Val(aREC05データ(25))
 
                         aSQL = aSQL & ",J400103 = '" & SqlLiteralText(aREC05データ(26)) & "'"
-                        aSQL = aSQL & ",J400203 = '" & SqlLiteralText(If(c市町村会計名.Trim <> "", c市町村会計名.Substring(0, 2), "")) & "'"
-                        aSQL = aSQL & ",J400303 = '" & SqlLiteralText(If(c市町村会計名.Trim <> "", c市町村会計名.Substring(2, 2), "")) & "'"
-                        aSQL = aSQL & ",J400403 = '" & SqlLiteralText(If(c市町村会計名.Trim <> "", c市町村会計名.Substring(4, 2), "")) & "'"
+                        aSQL = aSQL & ",J400203 = '" & SqlLiteralText(If(c市町村会計名.Trim <> "", Mid(c市町村会計名, 1, 2), "")) & "'"
+                        aSQL = aSQL & ",J400303 = '" & SqlLiteralText(If(c市町村会計名.Trim <> "", Mid(c市町村会計名, 3, 2), "")) & "'"
+                        aSQL = aSQL & ",J400403 = '" & SqlLiteralText(If(c市町村会計名.Trim <> "", Mid(c市町村会計名, 5, 2), "")) & "'"
                         If a履行年月.Trim <> "" And c市町村会計名.Trim <> "" Then
                             aSQL = aSQL & ",J404003 = '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & a作成年月日 & "' AND 区分=2 AND CD='" & SqlLiteralText(c市町村会計名.Trim) & "'")) & "'"
                         Else
@@ -261,9 +261,9 @@ Partial Public Class FPDCLASSjH30
                         aSQL = aSQL & ",J404803 = " & Val(aREC05データ(32))
 
                         aSQL = aSQL & ",J400104 = '" & SqlLiteralText(aREC05データ(33)) & "'"
-                        aSQL = aSQL & ",J400204 = '" & SqlLiteralText(If(d市町村会計名.Trim <> "", d市町村会計名.Substring(0, 2), "")) & "'"
-                        aSQL = aSQL & ",J400304 = '" & SqlLiteralText(If(d市町村会計名.Trim <> "", d市町村会計名.Substring(2, 2), "")) & "'"
-                        aSQL = aSQL & ",J400404 = '" & SqlLiteralText(If(d市町村会計名.Trim <> "", d市町村会計名.Substring(4, 2), "")) & "'"
+                        aSQL = aSQL & ",J400204 = '" & SqlLiteralText(If(d市町村会計名.Trim <> "", Mid(d市町村会計名, 1, 2), "")) & "'"
+                        aSQL = aSQL & ",J400304 = '" & SqlLiteralText(If(d市町村会計名.Trim <> "", Mid(d市町村会計名, 3, 2), "")) & "'"
+                        aSQL = aSQL & ",J400404 = '" & SqlLiteralText(If(d市町村会計名.Trim <> "", Mid(d市町村会計名, 5, 2), "")) & "'"
                         If a履行年月.Trim <> "" And d市町村会計名.Trim <> "" Then
                             aSQL = aSQL & ",J404004 = '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & a作成年月日 & "' AND 区分=2 AND CD='" & SqlLiteralText(d市町村会計名.Trim) & "'")) & "'"
                         Else
@@ -277,9 +277,9 @@ Partial Public Class FPDCLASSjH30
                         aSQL = aSQL & ",J404804 = " & Val(aREC05データ(39))
 
                         aSQL = aSQL & ",J400105 = '" & SqlLiteralText(aREC05データ(40)) & "'"
-                        aSQL = aSQL & ",J400205 = '" & SqlLiteralText(If(e市町村会計名.Trim <> "", e市町村会計名.Substring(0, 2), "")) & "'"
-                        aSQL = aSQL & ",J400305 = '" & SqlLiteralText(If(e市町村会計名.Trim <> "", e市町村会計名.Substring(2, 2), "")) & "'"
-                        aSQL = aSQL & ",J400405 = '" & SqlLiteralText(If(e市町村会計名.Trim <> "", e市町村会計名.Substring(4, 2), "")) & "'"
+                        aSQL = aSQL & ",J400205 = '" & SqlLiteralText(If(e市町村会計名.Trim <> "", Mid(e市町村会計名, 1, 2), "")) & "'"
+                        aSQL = aSQL & ",J400305 = '" & SqlLiteralText(If(e市町村会計名.Trim <> "", Mid(e市町村会計名, 3, 2), "")) & "'"
+                        aSQL = aSQL & ",J400405 = '" & SqlLiteralText(If(e市町村会計名.Trim <> "", Mid(e市町村会計名, 5, 2), "")) & "'"
                         If a履行年月.Trim <> "" And e市町村会計名.Trim <> "" Then
                             aSQL = aSQL & ",J404005 = '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & a作成年月日 & "' AND 区分=2 AND CD='" & SqlLiteralText(e市町村会計名.Trim) & "'")) & "'"
                         Else
@@ -293,9 +293,9 @@ Partial Public Class FPDCLASSjH30
                         aSQL = aSQL & ",J404805 = " & Val(aREC05データ(46))
 
                         aSQL = aSQL & ",J400106 = '" & SqlLiteralText(aREC05データ(47)) & "'"
-                        aSQL = aSQL & ",J400206 = '" & SqlLiteralText(If(f市町村会計名.Trim <> "", f市町村会計名.Substring(0, 2), "")) & "'"
-                        aSQL = aSQL & ",J400306 = '" & SqlLiteralText(If(f市町村会計名.Trim <> "", f市町村会計名.Substring(2, 2), "")) & "'"
-                        aSQL = aSQL & ",J400406 = '" & SqlLiteralText(If(f市町村会計名.Trim <> "", f市町村会計名.Substring(4, 2), "")) & "'"
+                        aSQL = aSQL & ",J400206 = '" & SqlLiteralText(If(f市町村会計名.Trim <> "", Mid(f市町村会計名, 1, 2), "")) & "'"
+                        aSQL = aSQL & ",J400306 = '" & SqlLiteralText(If(f市町村会計名.Trim <> "", Mid(f市町村会計名, 3, 2), "")) & "'"
+                        aSQL = aSQL & ",J400406 = '" & SqlLiteralText(If(f市町村会計名.Trim <> "", Mid(f市町村会計名, 5, 2), "")) & "'"
                         If a履行年月.Trim <> "" And f市町村会計名.Trim <> "" Then
                             aSQL = aSQL & ",J404006 = '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & a作成年月日 & "' AND 区分=2 AND CD='" & SqlLiteralText(f市町村会計名.Trim) & "'")) & "'"
                         Else
@@ -309,9 +309,9 @@ Partial Public Class FPDCLASSjH30
                         aSQL = aSQL & ",J404806 = " & Val(aREC05データ(53))
 
                         aSQL = aSQL & ",J400107 = '" & SqlLiteralText(aREC05データ(54)) & "'"
-                        aSQL = aSQL & ",J400207 = '" & SqlLiteralText(If(g市町村会計名.Trim <> "", g市町村会計名.Substring(0, 2), "")) & "'"
-                        aSQL = aSQL & ",J400307 = '" & SqlLiteralText(If(g市町村会計名.Trim <> "", g市町村会計名.Substring(2, 2), "")) & "'"
-                        aSQL = aSQL & ",J400407 = '" & SqlLiteralText(If(g市町村会計名.Trim <> "", g市町村会計名.Substring(4, 2), "")) & "'"
+                        aSQL = aSQL & ",J400207 = '" & SqlLiteralText(If(g市町村会計名.Trim <> "", Mid(g市町村会計名, 1, 2), "")) & "'"
+                        aSQL = aSQL & ",J400307 = '" & SqlLiteralText(If(g市町村会計名.Trim <> "", Mid(g市町村会計名, 3, 2), "")) & "'"
+                        aSQL = aSQL & ",J400407 = '" & SqlLiteralText(If(g市町村会計名.Trim <> "", Mid(g市町村会計名, 5, 2), "")) & "'"
                         If a履行年月.Trim <> "" And g市町村会計名.Trim <> "" Then
                             aSQL = aSQL & ",J404007 = '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & a作成年月日 & "' AND 区分=2 AND CD='" & SqlLiteralText(g市町村会計名.Trim) & "'")) & "'"
                         Else
@@ -572,9 +572,9 @@ Partial Public Class FPDCLASSjH30
                             aSQL = aSQL & "," & Val(JISYFDW2(19, ix))        ' 一時借入金の現在額その１他会計借入
 
                             aSQL = aSQL & ", '" & SqlLiteralText(JISYFDW2(20, ix)) & "'"       '  会計名（都道府県１）
-                            aSQL = aSQL & ",'" & SqlLiteralText(If(a従前更新用会計名.Trim <> "", a従前更新用会計名.Substring(0, 2), "")) & "'"       '  会計名通知識別（都道府県１）
-                            aSQL = aSQL & ",'" & SqlLiteralText(If(a従前更新用会計名.Trim <> "", a従前更新用会計名.Substring(2, 2), "")) & "'"       '  会計名通知枝番（都道府県１）
-                            aSQL = aSQL & ",'" & SqlLiteralText(If(a従前更新用会計名.Trim <> "", a従前更新用会計名.Substring(4, 2), "")) & "'"       '  会計名組織（都道府県１）
+                            aSQL = aSQL & ",'" & SqlLiteralText(If(a従前更新用会計名.Trim <> "", Mid(a従前更新用会計名, 1, 2), "")) & "'"       '  会計名通知識別（都道府県１）
+                            aSQL = aSQL & ",'" & SqlLiteralText(If(a従前更新用会計名.Trim <> "", Mid(a従前更新用会計名, 3, 2), "")) & "'"       '  会計名通知枝番（都道府県１）
+                            aSQL = aSQL & ",'" & SqlLiteralText(If(a従前更新用会計名.Trim <> "", Mid(a従前更新用会計名, 5, 2), "")) & "'"       '  会計名組織（都道府県１）
                             If a履行年月.Trim <> "" And a従前更新用会計名.Trim <> "" Then
                                 aSQL = aSQL & ", '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & a作成年月日 & "' AND 区分=2 AND CD='" & SqlLiteralText(a従前更新用会計名.Trim) & "'")) & "'"       ' 会計名（取得時）（都道府県１）
                             Else
@@ -587,9 +587,9 @@ Partial Public Class FPDCLASSjH30
                             aSQL = aSQL & "," & Val(JISYFDW2(25, ix))       ' １３と１４の額の差引残額（都道府県１）
                             aSQL = aSQL & "," & Val(JISYFDW2(26, ix))       ' ２２の額に対する国庫補助額（都道府県１）
                             aSQL = aSQL & ", '" & SqlLiteralText(JISYFDW2(27, ix)) & "'"       '  会計名（都道府県２）
-                            aSQL = aSQL & ",'" & SqlLiteralText(If(b従前更新用会計名.Trim <> "", b従前更新用会計名.Substring(0, 2), "")) & "'"       '  会計名通知識別（都道府県２）
-                            aSQL = aSQL & ",'" & SqlLiteralText(If(b従前更新用会計名.Trim <> "", b従前更新用会計名.Substring(2, 2), "")) & "'"       '  会計名通知枝番（都道府県２）
-                            aSQL = aSQL & ",'" & SqlLiteralText(If(b従前更新用会計名.Trim <> "", b従前更新用会計名.Substring(4, 2), "")) & "'"       '  会計名組織（都道府県２）
+                            aSQL = aSQL & ",'" & SqlLiteralText(If(b従前更新用会計名.Trim <> "", Mid(b従前更新用会計名, 1, 2), "")) & "'"       '  会計名通知識別（都道府県２）
+                            aSQL = aSQL & ",'" & SqlLiteralText(If(b従前更新用会計名.Trim <> "", Mid(b従前更新用会計名, 3, 2), "")) & "'"       '  会計名通知枝番（都道府県２）
+                            aSQL = aSQL & ",'" & SqlLiteralText(If(b従前更新用会計名.Trim <> "", Mid(b従前更新用会計名, 5, 2), "")) & "'"       '  会計名組織（都道府県２）
                             If a履行年月.Trim <> "" And b従前更新用会計名.Trim <> "" Then
                                 aSQL = aSQL & ", '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & a作成年月日 & "' AND 区分=2 AND CD='" & SqlLiteralText(b従前更新用会計名.Trim) & "'")) & "'"       ' 会計名（取得時）（都道府県２）
                             Else
@@ -602,9 +602,9 @@ Partial Public Class FPDCLASSjH30
                             aSQL = aSQL & "," & Val(JISYFDW2(32, ix))       ' １３と１４の額の差引残額（都道府県２）
                             aSQL = aSQL & "," & Val(JISYFDW2(33, ix))       ' ２２の額に対する国庫補助額（都道府県２）
                             aSQL = aSQL & ", '" & SqlLiteralText(JISYFDW2(34, ix)) & "'"       '  会計名（都道府県３）
-                            aSQL = aSQL & ",'" & SqlLiteralText(If(c従前更新用会計名.Trim <> "", c従前更新用会計名.Substring(0, 2), "")) & "'"       '  会計名通知識別（都道府県３）
-                            aSQL = aSQL & ",'" & SqlLiteralText(If(c従前更新用会計名.Trim <> "", c従前更新用会計名.Substring(2, 2), "")) & "'"       '  会計名通知枝番（都道府県３）
-                            aSQL = aSQL & ",'" & SqlLiteralText(If(c従前更新用会計名.Trim <> "", c従前更新用会計名.Substring(4, 2), "")) & "'"       '  会計名組織（都道府県３）
+                            aSQL = aSQL & ",'" & SqlLiteralText(If(c従前更新用会計名.Trim <> "", Mid(c従前更新用会計名, 1, 2), "")) & "'"       '  会計名通知識別（都道府県３）
+                            aSQL = aSQL & ",'" & SqlLiteralText(If(c従前更新用会計名.Trim <> "", Mid(c従前更新用会計名, 3, 2), "")) & "'"       '  会計名通知枝番（都道府県３）
+                            aSQL = aSQL & ",'" & SqlLiteralText(If(c従前更新用会計名.Trim <> "", Mid(c従前更新用会計名, 5, 2), "")) & "'"       '  会計名組織（都道府県３）
                             If a履行年月.Trim <> "" And c従前更新用会計名.Trim <> "" Then
                                 aSQL = aSQL & ", '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & a作成年月日 & "' AND 区分=2 AND CD='" & SqlLiteralText(c従前更新用会計名.Trim) & "'")) & "'"       ' 会計名（取得時）（都道府県３）
                             Else
@@ -617,9 +617,9 @@ Partial Public Class FPDCLASSjH30
                             aSQL = aSQL & "," & Val(JISYFDW2(39, ix))       ' １３と１４の額の差引残額（都道府県３）
                             aSQL = aSQL & "," & Val(JISYFDW2(40, ix))       ' ２２の額に対する国庫補助額（都道府県３）
                             aSQL = aSQL & ", '" & SqlLiteralText(JISYFDW2(41, ix)) & "'"       '  会計名（都道府県４）
-                            aSQL = aSQL & ",'" & SqlLiteralText(If(d従前更新用会計名.Trim <> "", d従前更新用会計名.Substring(0, 2), "")) & "'"       '  会計名通知識別（都道府県４）
-                            aSQL = aSQL & ",'" & SqlLiteralText(If(d従前更新用会計名.Trim <> "", d従前更新用会計名.Substring(2, 2), "")) & "'"       '  会計名通知枝番（都道府県４）
-                            aSQL = aSQL & ",'" & SqlLiteralText(If(d従前更新用会計名.Trim <> "", d従前更新用会計名.Substring(4, 2), "")) & "'"       '  会計名組織（都道府県４）
+                            aSQL = aSQL & ",'" & SqlLiteralText(If(d従前更新用会計名.Trim <> "", Mid(d従前更新用会計名, 1, 2), "")) & "'"       '  会計名通知識別（都道府県４）
+                            aSQL = aSQL & ",'" & SqlLiteralText(If(d従前更新用会計名.Trim <> "", Mid(d従前更新用会計名, 3, 2), "")) & "'"       '  会計名通知枝番（都道府県４）
+                            aSQL = aSQL & ",'" & SqlLiteralText(If(d従前更新用会計名.Trim <> "", Mid(d従前更新用会計名, 5, 2), "")) & "'"       '  会計名組織（都道府県４）
                             If a履行年月.Trim <> "" And d従前更新用会計名.Trim <> "" Then
                                 aSQL = aSQL & ", '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & a作成年月日 & "' AND 区分=2 AND CD='" & SqlLiteralText(d従前更新用会計名.Trim) & "'")) & "'"       ' 会計名（取得時）（都道府県４）
                             Else
@@ -632,9 +632,9 @@ Partial Public Class FPDCLASSjH30
                             aSQL = aSQL & "," & Val(JISYFDW2(46, ix))       ' １３と１４の額の差引残額（都道府県４）
                             aSQL = aSQL & "," & Val(JISYFDW2(47, ix))       ' ２２の額に対する国庫補助額（都道府県４）
                             aSQL = aSQL & ", '" & SqlLiteralText(JISYFDW2(48, ix)) & "'"       '  会計名（都道府県５）
-                            aSQL = aSQL & ",'" & SqlLiteralText(If(e従前更新用会計名.Trim <> "", e従前更新用会計名.Substring(0, 2), "")) & "'"       '  会計名通知識別（都道府県５）
-                            aSQL = aSQL & ",'" & SqlLiteralText(If(e従前更新用会計名.Trim <> "", e従前更新用会計名.Substring(2, 2), "")) & "'"       '  会計名通知枝番（都道府県５）
-                            aSQL = aSQL & ",'" & SqlLiteralText(If(e従前更新用会計名.Trim <> "", e従前更新用会計名.Substring(4, 2), "")) & "'"       '  会計名組織（都道府県５）
+                            aSQL = aSQL & ",'" & SqlLiteralText(If(e従前更新用会計名.Trim <> "", Mid(e従前更新用会計名, 1, 2), "")) & "'"       '  会計名通知識別（都道府県５）
+                            aSQL = aSQL & ",'" & SqlLiteralText(If(e従前更新用会計名.Trim <> "", Mid(e従前更新用会計名, 3, 2), "")) & "'"       '  会計名通知枝番（都道府県５）
+                            aSQL = aSQL & ",'" & SqlLiteralText(If(e従前更新用会計名.Trim <> "", Mid(e従前更新用会計名, 5, 2), "")) & "'"       '  会計名組織（都道府県５）
                             If a履行年月.Trim <> "" And e従前更新用会計名.Trim <> "" Then
                                 aSQL = aSQL & ", '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & a作成年月日 & "' AND 区分=2 AND CD='" & SqlLiteralText(e従前更新用会計名.Trim) & "'")) & "'"       ' 会計名（取得時）（都道府県５）
                             Else
@@ -647,9 +647,9 @@ Partial Public Class FPDCLASSjH30
                             aSQL = aSQL & "," & Val(JISYFDW2(53, ix))       ' １３と１４の額の差引残額（都道府県５）
                             aSQL = aSQL & "," & Val(JISYFDW2(54, ix))       ' ２２の額に対する国庫補助額（都道府県５）
                             aSQL = aSQL & ", '" & SqlLiteralText(JISYFDW2(55, ix)) & "'"       '  会計名（都道府県６）
-                            aSQL = aSQL & ",'" & SqlLiteralText(If(f従前更新用会計名.Trim <> "", f従前更新用会計名.Substring(0, 2), "")) & "'"       '  会計名通知識別（都道府県６）
-                            aSQL = aSQL & ",'" & SqlLiteralText(If(f従前更新用会計名.Trim <> "", f従前更新用会計名.Substring(2, 2), "")) & "'"       '  会計名通知枝番（都道府県６）
-                            aSQL = aSQL & ",'" & SqlLiteralText(If(f従前更新用会計名.Trim <> "", f従前更新用会計名.Substring(4, 2), "")) & "'"       '  会計名組織（都道府県６）
+                            aSQL = aSQL & ",'" & SqlLiteralText(If(f従前更新用会計名.Trim <> "", Mid(f従前更新用会計名, 1, 2), "")) & "'"       '  会計名通知識別（都道府県６）
+                            aSQL = aSQL & ",'" & SqlLiteralText(If(f従前更新用会計名.Trim <> "", Mid(f従前更新用会計名, 3, 2), "")) & "'"       '  会計名通知枝番（都道府県６）
+                            aSQL = aSQL & ",'" & SqlLiteralText(If(f従前更新用会計名.Trim <> "", Mid(f従前更新用会計名, 5, 2), "")) & "'"       '  会計名組織（都道府県６）
                             If a履行年月.Trim <> "" And f従前更新用会計名.Trim <> "" Then
                                 aSQL = aSQL & ", '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & a作成年月日 & "' AND 区分=2 AND CD='" & SqlLiteralText(f従前更新用会計名.Trim) & "'")) & "'"       ' 会計名（取得時）（都道府県６）
                             Else
@@ -662,9 +662,9 @@ Partial Public Class FPDCLASSjH30
                             aSQL = aSQL & "," & Val(JISYFDW2(60, ix))       ' １３と１４の額の差引残額（都道府県６）
                             aSQL = aSQL & "," & Val(JISYFDW2(61, ix))       ' ２２の額に対する国庫補助額（都道府県６）
                             aSQL = aSQL & ", '" & SqlLiteralText(JISYFDW2(62, ix)) & "'"       '  会計名（都道府県７）
-                            aSQL = aSQL & ",'" & SqlLiteralText(If(g従前更新用会計名.Trim <> "", g従前更新用会計名.Substring(0, 2), "")) & "'"       '  会計名通知識別（都道府県７）
-                            aSQL = aSQL & ",'" & SqlLiteralText(If(g従前更新用会計名.Trim <> "", g従前更新用会計名.Substring(2, 2), "")) & "'"       '  会計名通知枝番（都道府県７）
-                            aSQL = aSQL & ",'" & SqlLiteralText(If(g従前更新用会計名.Trim <> "", g従前更新用会計名.Substring(4, 2), "")) & "'"       '  会計名組織（都道府県７）
+                            aSQL = aSQL & ",'" & SqlLiteralText(If(g従前更新用会計名.Trim <> "", Mid(g従前更新用会計名, 1, 2), "")) & "'"       '  会計名通知識別（都道府県７）
+                            aSQL = aSQL & ",'" & SqlLiteralText(If(g従前更新用会計名.Trim <> "", Mid(g従前更新用会計名, 3, 2), "")) & "'"       '  会計名通知枝番（都道府県７）
+                            aSQL = aSQL & ",'" & SqlLiteralText(If(g従前更新用会計名.Trim <> "", Mid(g従前更新用会計名, 5, 2), "")) & "'"       '  会計名組織（都道府県７）
                             If a履行年月.Trim <> "" And g従前更新用会計名.Trim <> "" Then
                                 aSQL = aSQL & ", '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & a作成年月日 & "' AND 区分=2 AND CD='" & SqlLiteralText(g従前更新用会計名.Trim) & "'")) & "'"       ' 会計名（取得時）（都道府県７）
                             Else
@@ -690,9 +690,9 @@ Partial Public Class FPDCLASSjH30
                             aSQL = aSQL & "," & Val(aREC05データ(10))
                             aSQL = aSQL & "," & Val(aREC05データ(11))
                             aSQL = aSQL & ", '" & SqlLiteralText(aREC05データ(12)) & "'"
-                            aSQL = aSQL & ",'" & SqlLiteralText(If(a市町村会計名.Trim <> "", a市町村会計名.Substring(0, 2), "")) & "'"
-                            aSQL = aSQL & ",'" & SqlLiteralText(If(a市町村会計名.Trim <> "", a市町村会計名.Substring(2, 2), "")) & "'"
-                            aSQL = aSQL & ",'" & SqlLiteralText(If(a市町村会計名.Trim <> "", a市町村会計名.Substring(4, 2), "")) & "'"
+                            aSQL = aSQL & ",'" & SqlLiteralText(If(a市町村会計名.Trim <> "", Mid(a市町村会計名, 1, 2), "")) & "'"
+                            aSQL = aSQL & ",'" & SqlLiteralText(If(a市町村会計名.Trim <> "", Mid(a市町村会計名, 3, 2), "")) & "'"
+                            aSQL = aSQL & ",'" & SqlLiteralText(If(a市町村会計名.Trim <> "", Mid(a市町村会計名, 5, 2), "")) & "'"
                             If a履行年月.Trim <> "" And a市町村会計名.Trim <> "" Then
                                 aSQL = aSQL & ", '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & a作成年月日 & "' AND 区分=2 AND CD='" & SqlLiteralText(a市町村会計名.Trim) & "'")) & "'"
                             Else
@@ -705,9 +705,9 @@ Partial Public Class FPDCLASSjH30
                             aSQL = aSQL & "," & Val(aREC05データ(17))
                             aSQL = aSQL & "," & Val(aREC05データ(18))
                             aSQL = aSQL & ", '" & SqlLiteralText(aREC05データ(19)) & "'"
-                            aSQL = aSQL & ",'" & SqlLiteralText(If(b市町村会計名.Trim <> "", b市町村会計名.Substring(0, 2), "")) & "'"
-                            aSQL = aSQL & ",'" & SqlLiteralText(If(b市町村会計名.Trim <> "", b市町村会計名.Substring(2, 2), "")) & "'"
-                            aSQL = aSQL & ",'" & SqlLiteralText(If(b市町村会計名.Trim <> "", b市町村会計名.Substring(4, 2), "")) & "'"
+                            aSQL = aSQL & ",'" & SqlLiteralText(If(b市町村会計名.Trim <> "", Mid(b市町村会計名, 1, 2), "")) & "'"
+                            aSQL = aSQL & ",'" & SqlLiteralText(If(b市町村会計名.Trim <> "", Mid(b市町村会計名, 3, 2), "")) & "'"
+                            aSQL = aSQL & ",'" & SqlLiteralText(If(b市町村会計名.Trim <> "", Mid(b市町村会計名, 5, 2), "")) & "'"
                             If a履行年月.Trim <> "" And b市町村会計名.Trim <> "" Then
                                 aSQL = aSQL & ", '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & a作成年月日 & "' AND 区分=2 AND CD='" & SqlLiteralText(b市町村会計名.Trim) & "'")) & "'"
                             Else
@@ -720,9 +720,9 @@ Partial Public Class FPDCLASSjH30
                             aSQL = aSQL & "," & Val(aREC05データ(24))
                             aSQL = aSQL & "," & Val(aREC05データ(25))
                             aSQL = aSQL & ", '" & SqlLiteralText(aREC05データ(26)) & "'"
-                            aSQL = aSQL & ",'" & SqlLiteralText(If(c市町村会計名.Trim <> "", c市町村会計名.Substring(0, 2), "")) & "'"
-                            aSQL = aSQL & ",'" & SqlLiteralText(If(c市町村会計名.Trim <> "", c市町村会計名.Substring(2, 2), "")) & "'"
-                            aSQL = aSQL & ",'" & SqlLiteralText(If(c市町村会計名.Trim <> "", c市町村会計名.Substring(4, 2), "")) & "'"
+                            aSQL = aSQL & ",'" & SqlLiteralText(If(c市町村会計名.Trim <> "", Mid(c市町村会計名, 1, 2), "")) & "'"
+                            aSQL = aSQL & ",'" & SqlLiteralText(If(c市町村会計名.Trim <> "", Mid(c市町村会計名, 3, 2), "")) & "'"
+                            aSQL = aSQL & ",'" & SqlLiteralText(If(c市町村会計名.Trim <> "", Mid(c市町村会計名, 5, 2), "")) & "'"
                             If a履行年月.Trim <> "" And c市町村会計名.Trim <> "" Then
                                 aSQL = aSQL & ", '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & a作成年月日 & "' AND 区分=2 AND CD='" & SqlLiteralText(c市町村会計名.Trim) & "'")) & "'"
                             Else
@@ -735,9 +735,9 @@ Partial Public Class FPDCLASSjH30
                             aSQL = aSQL & "," & Val(aREC05データ(31))
                             aSQL = aSQL & "," & Val(aREC05データ(32))
                             aSQL = aSQL & ", '" & SqlLiteralText(aREC05データ(33)) & "'"
-                            aSQL = aSQL & ",'" & SqlLiteralText(If(d市町村会計名.Trim <> "", d市町村会計名.Substring(0, 2), "")) & "'"
-                            aSQL = aSQL & ",'" & SqlLiteralText(If(d市町村会計名.Trim <> "", d市町村会計名.Substring(2, 2), "")) & "'"
-                            aSQL = aSQL & ",'" & SqlLiteralText(If(d市町村会計名.Trim <> "", d市町村会計名.Substring(4, 2), "")) & "'"
+                            aSQL = aSQL & ",'" & SqlLiteralText(If(d市町村会計名.Trim <> "", Mid(d市町村会計名, 1, 2), "")) & "'"
+                            aSQL = aSQL & ",'" & SqlLiteralText(If(d市町村会計名.Trim <> "", Mid(d市町村会計名, 3, 2), "")) & "'"
+                            aSQL = aSQL & ",'" & SqlLiteralText(If(d市町村会計名.Trim <> "", Mid(d市町村会計名, 5, 2), "")) & "'"
                             If a履行年月.Trim <> "" And d市町村会計名.Trim <> "" Then
                                 aSQL = aSQL & ", '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & a作成年月日 & "' AND 区分=2 AND CD='" & SqlLiteralText(d市町村会計名.Trim) & "'")) & "'"
                             Else
@@ -750,9 +750,9 @@ Partial Public Class FPDCLASSjH30
                             aSQL = aSQL & "," & Val(aREC05データ(38))
                             aSQL = aSQL & "," & Val(aREC05データ(39))
                             aSQL = aSQL & ", '" & SqlLiteralText(aREC05データ(40)) & "'"
-                            aSQL = aSQL & ",'" & SqlLiteralText(If(e市町村会計名.Trim <> "", e市町村会計名.Substring(0, 2), "")) & "'"
-                            aSQL = aSQL & ",'" & SqlLiteralText(If(e市町村会計名.Trim <> "", e市町村会計名.Substring(2, 2), "")) & "'"
-                            aSQL = aSQL & ",'" & SqlLiteralText(If(e市町村会計名.Trim <> "", e市町村会計名.Substring(4, 2), "")) & "'"
+                            aSQL = aSQL & ",'" & SqlLiteralText(If(e市町村会計名.Trim <> "", Mid(e市町村会計名, 1, 2), "")) & "'"
+                            aSQL = aSQL & ",'" & SqlLiteralText(If(e市町村会計名.Trim <> "", Mid(e市町村会計名, 3, 2), "")) & "'"
+                            aSQL = aSQL & ",'" & SqlLiteralText(If(e市町村会計名.Trim <> "", Mid(e市町村会計名, 5, 2), "")) & "'"
                             If a履行年月.Trim <> "" And e市町村会計名.Trim <> "" Then
                                 aSQL = aSQL & ", '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & a作成年月日 & "' AND 区分=2 AND CD='" & SqlLiteralText(e市町村会計名.Trim) & "'")) & "'"
                             Else
@@ -765,9 +765,9 @@ Partial Public Class FPDCLASSjH30
                             aSQL = aSQL & "," & Val(aREC05データ(45))
                             aSQL = aSQL & "," & Val(aREC05データ(46))
                             aSQL = aSQL & ", '" & SqlLiteralText(aREC05データ(47)) & "'"
-                            aSQL = aSQL & ",'" & SqlLiteralText(If(f市町村会計名.Trim <> "", f市町村会計名.Substring(0, 2), "")) & "'"
-                            aSQL = aSQL & ",'" & SqlLiteralText(If(f市町村会計名.Trim <> "", f市町村会計名.Substring(2, 2), "")) & "'"
-                            aSQL = aSQL & ",'" & SqlLiteralText(If(f市町村会計名.Trim <> "", f市町村会計名.Substring(4, 2), "")) & "'"
+                            aSQL = aSQL & ",'" & SqlLiteralText(If(f市町村会計名.Trim <> "", Mid(f市町村会計名, 1, 2), "")) & "'"
+                            aSQL = aSQL & ",'" & SqlLiteralText(If(f市町村会計名.Trim <> "", Mid(f市町村会計名, 3, 2), "")) & "'"
+                            aSQL = aSQL & ",'" & SqlLiteralText(If(f市町村会計名.Trim <> "", Mid(f市町村会計名, 5, 2), "")) & "'"
                             If a履行年月.Trim <> "" And f市町村会計名.Trim <> "" Then
                                 aSQL = aSQL & ", '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & a作成年月日 & "' AND 区分=2 AND CD='" & SqlLiteralText(f市町村会計名.Trim) & "'")) & "'"
                             Else
@@ -780,9 +780,9 @@ Partial Public Class FPDCLASSjH30
                             aSQL = aSQL & "," & Val(aREC05データ(52))
                             aSQL = aSQL & "," & Val(aREC05データ(53))
                             aSQL = aSQL & ", '" & SqlLiteralText(aREC05データ(54)) & "'"
-                            aSQL = aSQL & ",'" & SqlLiteralText(If(g市町村会計名.Trim <> "", g市町村会計名.Substring(0, 2), "")) & "'"
-                            aSQL = aSQL & ",'" & SqlLiteralText(If(g市町村会計名.Trim <> "", g市町村会計名.Substring(2, 2), "")) & "'"
-                            aSQL = aSQL & ",'" & SqlLiteralText(If(g市町村会計名.Trim <> "", g市町村会計名.Substring(4, 2), "")) & "'"
+                            aSQL = aSQL & ",'" & SqlLiteralText(If(g市町村会計名.Trim <> "", Mid(g市町村会計名, 1, 2), "")) & "'"
+                            aSQL = aSQL & ",'" & SqlLiteralText(If(g市町村会計名.Trim <> "", Mid(g市町村会計名, 3, 2), "")) & "'"
+                            aSQL = aSQL & ",'" & SqlLiteralText(If(g市町村会計名.Trim <> "", Mid(g市町村会計名, 5, 2), "")) & "'"
                             If a履行年月.Trim <> "" And g市町村会計名.Trim <> "" Then
                                 aSQL = aSQL & ", '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & a作成年月日 & "' AND 区分=2 AND CD='" & SqlLiteralText(g市町村会計名.Trim) & "'")) & "'"
                             Else

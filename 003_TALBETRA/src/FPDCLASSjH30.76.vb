@@ -56,12 +56,12 @@ Partial Public Class FPDCLASSjH30
                         Sql = Sql & ",CHKKEY = '" & tCHKKEY & "'"
                         Sql = Sql & ",J3021 = " & Val(JISYFDW2(8, r))
                         Sql = Sql & ",J3031 = " & Val(JISYFDW2(9, r))
-                        Sql = Sql & ",J300101 = '" & JISYFDW2(10, r) & "'"
-                        Sql = Sql & ",J300201 = '" & If(t附表事業名_J300401.Trim <> "", t附表事業名_J300401.Substring(0, 2), "") & "'"
-                        Sql = Sql & ",J300301 = '" & If(t附表事業名_J300401.Trim <> "", t附表事業名_J300401.Substring(2, 2), "") & "'"
-                        Sql = Sql & ",J300401 = '" & If(t附表事業名_J300401.Trim <> "", t附表事業名_J300401.Substring(4, 2), "") & "'"
+                        Sql = Sql & ",J300101 = '" & Replace(JISYFDW2(10, r), "'", "''") & "'"
+                        Sql = Sql & ",J300201 = '" & If(t附表事業名_J300401.Trim <> "", Mid(t附表事業名_J300401, 1, 2).Replace("'", "''"), "") & "'"
+                        Sql = Sql & ",J300301 = '" & If(t附表事業名_J300401.Trim <> "", Mid(t附表事業名_J300401, 3, 2).Replace("'", "''"), "") & "'"
+                        Sql = Sql & ",J300401 = '" & If(t附表事業名_J300401.Trim <> "", Mid(t附表事業名_J300401, 5, 2).Replace("'", "''"), "") & "'"
                         If NENDO.Trim <> "" And t附表事業名_J300401.Trim <> "" Then
-                            Sql = Sql & ",J304001 = '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & t附表事業名_J300401.Trim & "'") & "'"
+                            Sql = Sql & ",J304001 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & t附表事業名_J300401.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             Sql = Sql & ",J304001 = ''"
                         End If
@@ -71,12 +71,12 @@ Partial Public Class FPDCLASSjH30
                         Sql = Sql & ",J304501 = " & Val(JISYFDW2(14, r)) '給付費
                         Sql = Sql & ",J304701 = " & Val(JISYFDW2(15, r)) '保険者負担額
                         Sql = Sql & ",J304801 = " & Val(JISYFDW2(16, r)) '一部負担金
-                        Sql = Sql & ",J300102 = '" & JISYFDW2(17, r) & "'"
-                        Sql = Sql & ",J300202 = '" & If(t附表事業名_J300402.Trim <> "", t附表事業名_J300402.Substring(0, 2), "") & "'"
-                        Sql = Sql & ",J300302 = '" & If(t附表事業名_J300402.Trim <> "", t附表事業名_J300402.Substring(2, 2), "") & "'"
-                        Sql = Sql & ",J300402 = '" & If(t附表事業名_J300402.Trim <> "", t附表事業名_J300402.Substring(4, 2), "") & "'"
+                        Sql = Sql & ",J300102 = '" & Replace(JISYFDW2(17, r), "'", "''") & "'"
+                        Sql = Sql & ",J300202 = '" & If(t附表事業名_J300402.Trim <> "", Mid(t附表事業名_J300402, 1, 2).Replace("'", "''"), "") & "'"
+                        Sql = Sql & ",J300302 = '" & If(t附表事業名_J300402.Trim <> "", Mid(t附表事業名_J300402, 3, 2).Replace("'", "''"), "") & "'"
+                        Sql = Sql & ",J300402 = '" & If(t附表事業名_J300402.Trim <> "", Mid(t附表事業名_J300402, 5, 2).Replace("'", "''"), "") & "'"
                         If NENDO.Trim <> "" And t附表事業名_J300402.Trim <> "" Then
-                            Sql = Sql & ",J304002 = '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & t附表事業名_J300402.Trim & "'") & "'"
+                            Sql = Sql & ",J304002 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & t附表事業名_J300402.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             Sql = Sql & ",J304002 = ''"
                         End If
@@ -86,12 +86,12 @@ Partial Public Class FPDCLASSjH30
                         Sql = Sql & ",J304502 = " & Val(JISYFDW2(21, r)) '給付費
                         Sql = Sql & ",J304702 = " & Val(JISYFDW2(22, r)) '保険者負担額
                         Sql = Sql & ",J304802 = " & Val(JISYFDW2(23, r)) '一部負担金
-                        Sql = Sql & ",J300103 = '" & JISYFDW2(24, r) & "'"
-                        Sql = Sql & ",J300203 = '" & If(t附表事業名_J300403.Trim <> "", t附表事業名_J300403.Substring(0, 2), "") & "'"
-                        Sql = Sql & ",J300303 = '" & If(t附表事業名_J300403.Trim <> "", t附表事業名_J300403.Substring(2, 2), "") & "'"
-                        Sql = Sql & ",J300403 = '" & If(t附表事業名_J300403.Trim <> "", t附表事業名_J300403.Substring(4, 2), "") & "'"
+                        Sql = Sql & ",J300103 = '" & Replace(JISYFDW2(24, r), "'", "''") & "'"
+                        Sql = Sql & ",J300203 = '" & If(t附表事業名_J300403.Trim <> "", Mid(t附表事業名_J300403, 1, 2).Replace("'", "''"), "") & "'"
+                        Sql = Sql & ",J300303 = '" & If(t附表事業名_J300403.Trim <> "", Mid(t附表事業名_J300403, 3, 2).Replace("'", "''"), "") & "'"
+                        Sql = Sql & ",J300403 = '" & If(t附表事業名_J300403.Trim <> "", Mid(t附表事業名_J300403, 5, 2).Replace("'", "''"), "") & "'"
                         If NENDO.Trim <> "" And t附表事業名_J300403.Trim <> "" Then
-                            Sql = Sql & ",J304003 = '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & t附表事業名_J300403.Trim & "'") & "'"
+                            Sql = Sql & ",J304003 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & t附表事業名_J300403.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             Sql = Sql & ",J304003 = ''"
                         End If
@@ -101,12 +101,12 @@ Partial Public Class FPDCLASSjH30
                         Sql = Sql & ",J304503 = " & Val(JISYFDW2(28, r)) '給付費
                         Sql = Sql & ",J304703 = " & Val(JISYFDW2(29, r)) '保険者負担額
                         Sql = Sql & ",J304803 = " & Val(JISYFDW2(30, r)) '一部負担金
-                        Sql = Sql & ",J300104 = '" & JISYFDW2(31, r) & "'"
-                        Sql = Sql & ",J300204 = '" & If(t附表事業名_J300404.Trim <> "", t附表事業名_J300404.Substring(0, 2), "") & "'"
-                        Sql = Sql & ",J300304 = '" & If(t附表事業名_J300404.Trim <> "", t附表事業名_J300404.Substring(2, 2), "") & "'"
-                        Sql = Sql & ",J300404 = '" & If(t附表事業名_J300404.Trim <> "", t附表事業名_J300404.Substring(4, 2), "") & "'"
+                        Sql = Sql & ",J300104 = '" & Replace(JISYFDW2(31, r), "'", "''") & "'"
+                        Sql = Sql & ",J300204 = '" & If(t附表事業名_J300404.Trim <> "", Mid(t附表事業名_J300404, 1, 2).Replace("'", "''"), "") & "'"
+                        Sql = Sql & ",J300304 = '" & If(t附表事業名_J300404.Trim <> "", Mid(t附表事業名_J300404, 3, 2).Replace("'", "''"), "") & "'"
+                        Sql = Sql & ",J300404 = '" & If(t附表事業名_J300404.Trim <> "", Mid(t附表事業名_J300404, 5, 2).Replace("'", "''"), "") & "'"
                         If NENDO.Trim <> "" And t附表事業名_J300404.Trim <> "" Then
-                            Sql = Sql & ",J304004 = '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & t附表事業名_J300404.Trim & "'") & "'"
+                            Sql = Sql & ",J304004 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & t附表事業名_J300404.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             Sql = Sql & ",J304004 = ''"
                         End If
@@ -117,12 +117,12 @@ Partial Public Class FPDCLASSjH30
                         Sql = Sql & ",J304704 = " & Val(JISYFDW2(36, r)) '保険者負担額
                         Sql = Sql & ",J304804 = " & Val(JISYFDW2(37, r)) '一部負担金
 
-                        Sql = Sql & ",J300105 = '" & tハイブリッド(0) & "'"
-                        Sql = Sql & ",J300205 = '" & If(t総計ハイブリッド_J300105.Trim <> "", t総計ハイブリッド_J300105.Substring(0, 2), "") & "'"
-                        Sql = Sql & ",J300305 = '" & If(t総計ハイブリッド_J300105.Trim <> "", t総計ハイブリッド_J300105.Substring(2, 2), "") & "'"
-                        Sql = Sql & ",J300405 = '" & If(t総計ハイブリッド_J300105.Trim <> "", t総計ハイブリッド_J300105.Substring(4, 2), "") & "'"
+                        Sql = Sql & ",J300105 = '" & Replace(tハイブリッド(0), "'", "''") & "'"
+                        Sql = Sql & ",J300205 = '" & If(t総計ハイブリッド_J300105.Trim <> "", Mid(t総計ハイブリッド_J300105, 1, 2).Replace("'", "''"), "") & "'"
+                        Sql = Sql & ",J300305 = '" & If(t総計ハイブリッド_J300105.Trim <> "", Mid(t総計ハイブリッド_J300105, 3, 2).Replace("'", "''"), "") & "'"
+                        Sql = Sql & ",J300405 = '" & If(t総計ハイブリッド_J300105.Trim <> "", Mid(t総計ハイブリッド_J300105, 5, 2).Replace("'", "''"), "") & "'"
                         If NENDO.Trim <> "" And t総計ハイブリッド_J300105.Trim <> "" Then
-                            Sql = Sql & ",J304005 = '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & t総計ハイブリッド_J300105.Trim & "'") & "'"
+                            Sql = Sql & ",J304005 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & t総計ハイブリッド_J300105.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             Sql = Sql & ",J304005 = ''"
                         End If
@@ -133,12 +133,12 @@ Partial Public Class FPDCLASSjH30
                         Sql = Sql & ",J304705 = " & Val(tハイブリッド(5)) '保険者負担額
                         Sql = Sql & ",J304805 = " & Val(tハイブリッド(6)) '一部負担金
 
-                        Sql = Sql & ",J300106 = '" & tハイブリッド(7) & "'"
-                        Sql = Sql & ",J300206 = '" & If(t総計ハイブリッド_J300106.Trim <> "", t総計ハイブリッド_J300106.Substring(0, 2), "") & "'"
-                        Sql = Sql & ",J300306 = '" & If(t総計ハイブリッド_J300106.Trim <> "", t総計ハイブリッド_J300106.Substring(2, 2), "") & "'"
-                        Sql = Sql & ",J300406 = '" & If(t総計ハイブリッド_J300106.Trim <> "", t総計ハイブリッド_J300106.Substring(4, 2), "") & "'"
+                        Sql = Sql & ",J300106 = '" & Replace(tハイブリッド(7), "'", "''") & "'"
+                        Sql = Sql & ",J300206 = '" & If(t総計ハイブリッド_J300106.Trim <> "", Mid(t総計ハイブリッド_J300106, 1, 2).Replace("'", "''"), "") & "'"
+                        Sql = Sql & ",J300306 = '" & If(t総計ハイブリッド_J300106.Trim <> "", Mid(t総計ハイブリッド_J300106, 3, 2).Replace("'", "''"), "") & "'"
+                        Sql = Sql & ",J300406 = '" & If(t総計ハイブリッド_J300106.Trim <> "", Mid(t総計ハイブリッド_J300106, 5, 2).Replace("'", "''"), "") & "'"
                         If NENDO.Trim <> "" And t総計ハイブリッド_J300106.Trim <> "" Then
-                            Sql = Sql & ",J304006 = '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & t総計ハイブリッド_J300106.Trim & "'") & "'"
+                            Sql = Sql & ",J304006 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & t総計ハイブリッド_J300106.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             Sql = Sql & ",J304006 = ''"
                         End If
@@ -149,12 +149,12 @@ Partial Public Class FPDCLASSjH30
                         Sql = Sql & ",J304706 = " & Val(tハイブリッド(12)) '保険者負担額
                         Sql = Sql & ",J304806 = " & Val(tハイブリッド(13)) '一部負担金
 
-                        Sql = Sql & ",J300107 = '" & tハイブリッド(14) & "'"
-                        Sql = Sql & ",J300207 = '" & If(t総計ハイブリッド_J300107.Trim <> "", t総計ハイブリッド_J300107.Substring(0, 2), "") & "'"
-                        Sql = Sql & ",J300307 = '" & If(t総計ハイブリッド_J300107.Trim <> "", t総計ハイブリッド_J300107.Substring(2, 2), "") & "'"
-                        Sql = Sql & ",J300407 = '" & If(t総計ハイブリッド_J300107.Trim <> "", t総計ハイブリッド_J300107.Substring(4, 2), "") & "'"
+                        Sql = Sql & ",J300107 = '" & Replace(tハイブリッド(14), "'", "''") & "'"
+                        Sql = Sql & ",J300207 = '" & If(t総計ハイブリッド_J300107.Trim <> "", Mid(t総計ハイブリッド_J300107, 1, 2).Replace("'", "''"), "") & "'"
+                        Sql = Sql & ",J300307 = '" & If(t総計ハイブリッド_J300107.Trim <> "", Mid(t総計ハイブリッド_J300107, 3, 2).Replace("'", "''"), "") & "'"
+                        Sql = Sql & ",J300407 = '" & If(t総計ハイブリッド_J300107.Trim <> "", Mid(t総計ハイブリッド_J300107, 5, 2).Replace("'", "''"), "") & "'"
                         If NENDO.Trim <> "" And t総計ハイブリッド_J300107.Trim <> "" Then
-                            Sql = Sql & ",J304007 = '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & t総計ハイブリッド_J300107.Trim & "'") & "'"
+                            Sql = Sql & ",J304007 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & t総計ハイブリッド_J300107.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                         Else
                             Sql = Sql & ",J304007 = ''"
                         End If
@@ -319,12 +319,12 @@ Partial Public Class FPDCLASSjH30
                             Sql = Sql & ",'" & tCHKKEY & "'"
                             Sql = Sql & "," & Val(JISYFDW2(8, r))
                             Sql = Sql & "," & Val(JISYFDW2(9, r))
-                            Sql = Sql & ", '" & JISYFDW2(10, r) & "'"
-                            Sql = Sql & ",'" & If(t附表事業名_J300401.Trim <> "", t附表事業名_J300401.Substring(0, 2), "") & "'"
-                            Sql = Sql & ",'" & If(t附表事業名_J300401.Trim <> "", t附表事業名_J300401.Substring(2, 2), "") & "'"
-                            Sql = Sql & ",'" & If(t附表事業名_J300401.Trim <> "", t附表事業名_J300401.Substring(4, 2), "") & "'"
+                            Sql = Sql & ", '" & Replace(JISYFDW2(10, r), "'", "''") & "'"
+                            Sql = Sql & ",'" & If(t附表事業名_J300401.Trim <> "", Mid(t附表事業名_J300401, 1, 2).Replace("'", "''"), "") & "'"
+                            Sql = Sql & ",'" & If(t附表事業名_J300401.Trim <> "", Mid(t附表事業名_J300401, 3, 2).Replace("'", "''"), "") & "'"
+                            Sql = Sql & ",'" & If(t附表事業名_J300401.Trim <> "", Mid(t附表事業名_J300401, 5, 2).Replace("'", "''"), "") & "'"
                             If NENDO.Trim <> "" And t附表事業名_J300401.Trim <> "" Then
-                                Sql = Sql & ", '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & t附表事業名_J300401.Trim & "'") & "'"
+                                Sql = Sql & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & t附表事業名_J300401.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 Sql = Sql & ",''"
                             End If
@@ -334,12 +334,12 @@ Partial Public Class FPDCLASSjH30
                             Sql = Sql & "," & Val(JISYFDW2(14, r)) '給付費
                             Sql = Sql & "," & Val(JISYFDW2(15, r)) '保険者負担額
                             Sql = Sql & "," & Val(JISYFDW2(16, r)) '一部負担金
-                            Sql = Sql & ", '" & JISYFDW2(17, r) & "'"
-                            Sql = Sql & ",'" & If(t附表事業名_J300402.Trim <> "", t附表事業名_J300402.Substring(0, 2), "") & "'"
-                            Sql = Sql & ",'" & If(t附表事業名_J300402.Trim <> "", t附表事業名_J300402.Substring(2, 2), "") & "'"
-                            Sql = Sql & ",'" & If(t附表事業名_J300402.Trim <> "", t附表事業名_J300402.Substring(4, 2), "") & "'"
+                            Sql = Sql & ", '" & Replace(JISYFDW2(17, r), "'", "''") & "'"
+                            Sql = Sql & ",'" & If(t附表事業名_J300402.Trim <> "", Mid(t附表事業名_J300402, 1, 2).Replace("'", "''"), "") & "'"
+                            Sql = Sql & ",'" & If(t附表事業名_J300402.Trim <> "", Mid(t附表事業名_J300402, 3, 2).Replace("'", "''"), "") & "'"
+                            Sql = Sql & ",'" & If(t附表事業名_J300402.Trim <> "", Mid(t附表事業名_J300402, 5, 2).Replace("'", "''"), "") & "'"
                             If NENDO.Trim <> "" And t附表事業名_J300402.Trim <> "" Then
-                                Sql = Sql & ", '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & t附表事業名_J300402.Trim & "'") & "'"
+                                Sql = Sql & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & t附表事業名_J300402.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 Sql = Sql & ",''"
                             End If
@@ -349,12 +349,12 @@ Partial Public Class FPDCLASSjH30
                             Sql = Sql & "," & Val(JISYFDW2(21, r)) '給付費
                             Sql = Sql & "," & Val(JISYFDW2(22, r)) '保険者負担額
                             Sql = Sql & "," & Val(JISYFDW2(23, r)) '一部負担金
-                            Sql = Sql & ", '" & JISYFDW2(24, r) & "'"
-                            Sql = Sql & ",'" & If(t附表事業名_J300403.Trim <> "", t附表事業名_J300403.Substring(0, 2), "") & "'"
-                            Sql = Sql & ",'" & If(t附表事業名_J300403.Trim <> "", t附表事業名_J300403.Substring(2, 2), "") & "'"
-                            Sql = Sql & ",'" & If(t附表事業名_J300403.Trim <> "", t附表事業名_J300403.Substring(4, 2), "") & "'"
+                            Sql = Sql & ", '" & Replace(JISYFDW2(24, r), "'", "''") & "'"
+                            Sql = Sql & ",'" & If(t附表事業名_J300403.Trim <> "", Mid(t附表事業名_J300403, 1, 2).Replace("'", "''"), "") & "'"
+                            Sql = Sql & ",'" & If(t附表事業名_J300403.Trim <> "", Mid(t附表事業名_J300403, 3, 2).Replace("'", "''"), "") & "'"
+                            Sql = Sql & ",'" & If(t附表事業名_J300403.Trim <> "", Mid(t附表事業名_J300403, 5, 2).Replace("'", "''"), "") & "'"
                             If NENDO.Trim <> "" And t附表事業名_J300403.Trim <> "" Then
-                                Sql = Sql & ", '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & t附表事業名_J300403.Trim & "'") & "'"
+                                Sql = Sql & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & t附表事業名_J300403.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 Sql = Sql & ",''"
                             End If
@@ -364,12 +364,12 @@ Partial Public Class FPDCLASSjH30
                             Sql = Sql & "," & Val(JISYFDW2(28, r)) '給付費
                             Sql = Sql & "," & Val(JISYFDW2(29, r)) '保険者負担額
                             Sql = Sql & "," & Val(JISYFDW2(30, r)) '一部負担金
-                            Sql = Sql & ", '" & JISYFDW2(31, r) & "'"
-                            Sql = Sql & ",'" & If(t附表事業名_J300404.Trim <> "", t附表事業名_J300404.Substring(0, 2), "") & "'"
-                            Sql = Sql & ",'" & If(t附表事業名_J300404.Trim <> "", t附表事業名_J300404.Substring(2, 2), "") & "'"
-                            Sql = Sql & ",'" & If(t附表事業名_J300404.Trim <> "", t附表事業名_J300404.Substring(4, 2), "") & "'"
+                            Sql = Sql & ", '" & Replace(JISYFDW2(31, r), "'", "''") & "'"
+                            Sql = Sql & ",'" & If(t附表事業名_J300404.Trim <> "", Mid(t附表事業名_J300404, 1, 2).Replace("'", "''"), "") & "'"
+                            Sql = Sql & ",'" & If(t附表事業名_J300404.Trim <> "", Mid(t附表事業名_J300404, 3, 2).Replace("'", "''"), "") & "'"
+                            Sql = Sql & ",'" & If(t附表事業名_J300404.Trim <> "", Mid(t附表事業名_J300404, 5, 2).Replace("'", "''"), "") & "'"
                             If NENDO.Trim <> "" And t附表事業名_J300404.Trim <> "" Then
-                                Sql = Sql & ", '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & t附表事業名_J300404.Trim & "'") & "'"
+                                Sql = Sql & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & t附表事業名_J300404.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 Sql = Sql & ",''"
                             End If
@@ -380,12 +380,12 @@ Partial Public Class FPDCLASSjH30
                             Sql = Sql & "," & Val(JISYFDW2(36, r)) '保険者負担額
                             Sql = Sql & "," & Val(JISYFDW2(37, r)) '一部負担金
 
-                            Sql = Sql & ", '" & tハイブリッド(0) & "'"
-                            Sql = Sql & ",'" & If(t総計ハイブリッド_J300105.Trim <> "", t総計ハイブリッド_J300105.Substring(0, 2), "") & "'"
-                            Sql = Sql & ",'" & If(t総計ハイブリッド_J300105.Trim <> "", t総計ハイブリッド_J300105.Substring(2, 2), "") & "'"
-                            Sql = Sql & ",'" & If(t総計ハイブリッド_J300105.Trim <> "", t総計ハイブリッド_J300105.Substring(4, 2), "") & "'"
+                            Sql = Sql & ", '" & Replace(tハイブリッド(0), "'", "''") & "'"
+                            Sql = Sql & ",'" & If(t総計ハイブリッド_J300105.Trim <> "", Mid(t総計ハイブリッド_J300105, 1, 2).Replace("'", "''"), "") & "'"
+                            Sql = Sql & ",'" & If(t総計ハイブリッド_J300105.Trim <> "", Mid(t総計ハイブリッド_J300105, 3, 2).Replace("'", "''"), "") & "'"
+                            Sql = Sql & ",'" & If(t総計ハイブリッド_J300105.Trim <> "", Mid(t総計ハイブリッド_J300105, 5, 2).Replace("'", "''"), "") & "'"
                             If NENDO.Trim <> "" And t総計ハイブリッド_J300105.Trim <> "" Then
-                                Sql = Sql & ", '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & t総計ハイブリッド_J300105.Trim & "'") & "'"
+                                Sql = Sql & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & t総計ハイブリッド_J300105.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 Sql = Sql & ",''"
                             End If
@@ -396,12 +396,12 @@ Partial Public Class FPDCLASSjH30
                             Sql = Sql & "," & Val(tハイブリッド(5)) '保険者負担額
                             Sql = Sql & "," & Val(tハイブリッド(6)) '一部負担金
 
-                            Sql = Sql & ", '" & tハイブリッド(7) & "'"
-                            Sql = Sql & ",'" & If(t総計ハイブリッド_J300106.Trim <> "", t総計ハイブリッド_J300106.Substring(0, 2), "") & "'"
-                            Sql = Sql & ",'" & If(t総計ハイブリッド_J300106.Trim <> "", t総計ハイブリッド_J300106.Substring(2, 2), "") & "'"
-                            Sql = Sql & ",'" & If(t総計ハイブリッド_J300106.Trim <> "", t総計ハイブリッド_J300106.Substring(4, 2), "") & "'"
+                            Sql = Sql & ", '" & Replace(tハイブリッド(7), "'", "''") & "'"
+                            Sql = Sql & ",'" & If(t総計ハイブリッド_J300106.Trim <> "", Mid(t総計ハイブリッド_J300106, 1, 2).Replace("'", "''"), "") & "'"
+                            Sql = Sql & ",'" & If(t総計ハイブリッド_J300106.Trim <> "", Mid(t総計ハイブリッド_J300106, 3, 2).Replace("'", "''"), "") & "'"
+                            Sql = Sql & ",'" & If(t総計ハイブリッド_J300106.Trim <> "", Mid(t総計ハイブリッド_J300106, 5, 2).Replace("'", "''"), "") & "'"
                             If NENDO.Trim <> "" And t総計ハイブリッド_J300106.Trim <> "" Then
-                                Sql = Sql & ", '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & t総計ハイブリッド_J300106.Trim & "'") & "'"
+                                Sql = Sql & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & t総計ハイブリッド_J300106.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 Sql = Sql & ",''"
                             End If
@@ -412,12 +412,12 @@ Partial Public Class FPDCLASSjH30
                             Sql = Sql & "," & Val(tハイブリッド(12)) '保険者負担額
                             Sql = Sql & "," & Val(tハイブリッド(13)) '一部負担金
 
-                            Sql = Sql & ", '" & tハイブリッド(14) & "'"
-                            Sql = Sql & ",'" & If(t総計ハイブリッド_J300107.Trim <> "", t総計ハイブリッド_J300107.Substring(0, 2), "") & "'"
-                            Sql = Sql & ",'" & If(t総計ハイブリッド_J300107.Trim <> "", t総計ハイブリッド_J300107.Substring(2, 2), "") & "'"
-                            Sql = Sql & ",'" & If(t総計ハイブリッド_J300107.Trim <> "", t総計ハイブリッド_J300107.Substring(4, 2), "") & "'"
+                            Sql = Sql & ", '" & Replace(tハイブリッド(14), "'", "''") & "'"
+                            Sql = Sql & ",'" & If(t総計ハイブリッド_J300107.Trim <> "", Mid(t総計ハイブリッド_J300107, 1, 2).Replace("'", "''"), "") & "'"
+                            Sql = Sql & ",'" & If(t総計ハイブリッド_J300107.Trim <> "", Mid(t総計ハイブリッド_J300107, 3, 2).Replace("'", "''"), "") & "'"
+                            Sql = Sql & ",'" & If(t総計ハイブリッド_J300107.Trim <> "", Mid(t総計ハイブリッド_J300107, 5, 2).Replace("'", "''"), "") & "'"
                             If NENDO.Trim <> "" And t総計ハイブリッド_J300107.Trim <> "" Then
-                                Sql = Sql & ", '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & t総計ハイブリッド_J300107.Trim & "'") & "'"
+                                Sql = Sql & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & t総計ハイブリッド_J300107.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 Sql = Sql & ",''"
                             End If

@@ -101,9 +101,9 @@ Partial Public Class FPDCLASSjH30
                                                              If(REC2 = 13, データ11(50),
                                                              If(REC2 = 14, データ11(60),
                                                              If(REC2 = 15, データ12(0), " "))))))))))))))).Trim) & "'"
-                            RSSQL = RSSQL & ",J0002 = '" & SqlText(If(事業名.Trim <> "", 事業名.Substring(0, 2).Trim, "")) & "'"
-                            RSSQL = RSSQL & ",J0003 = '" & SqlText(If(事業名.Trim <> "", 事業名.Substring(2, 2).Trim, "")) & "'"
-                            RSSQL = RSSQL & ",J0004 = '" & SqlText(If(事業名.Trim <> "", 事業名.Substring(4, 2).Trim, "")) & "'"
+                            RSSQL = RSSQL & ",J0002 = '" & SqlText(If(事業名.Trim <> "", Mid(事業名, 1, 2).Trim, "")) & "'"
+                            RSSQL = RSSQL & ",J0003 = '" & SqlText(If(事業名.Trim <> "", Mid(事業名, 3, 2).Trim, "")) & "'"
+                            RSSQL = RSSQL & ",J0004 = '" & SqlText(If(事業名.Trim <> "", Mid(事業名, 5, 2).Trim, "")) & "'"
                             If チェックキー年度.Trim <> "" And 事業名.Trim <> "" Then
                                 RSSQL = RSSQL & ",J0010 = '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & yukou & "' AND 区分=2 AND CD='" & SqlText(事業名.Trim) & "'")) & "'"
                             Else
@@ -319,9 +319,9 @@ Partial Public Class FPDCLASSjH30
                                                        If(REC2 = 13, データ11(50),
                                                        If(REC2 = 14, データ11(60),
                                                        If(REC2 = 15, データ12(0), " "))))))))))))))).Trim) & "'"
-                                RSSQL = RSSQL & ",'" & SqlText(If(事業名.Trim <> "", 事業名.Substring(0, 2).Trim, "")) & "'"
-                                RSSQL = RSSQL & ",'" & SqlText(If(事業名.Trim <> "", 事業名.Substring(2, 2).Trim, "")) & "'"
-                                RSSQL = RSSQL & ",'" & SqlText(If(事業名.Trim <> "", 事業名.Substring(4, 2).Trim, "")) & "'"
+                                RSSQL = RSSQL & ",'" & SqlText(If(事業名.Trim <> "", Mid(事業名, 1, 2).Trim, "")) & "'"
+                                RSSQL = RSSQL & ",'" & SqlText(If(事業名.Trim <> "", Mid(事業名, 3, 2).Trim, "")) & "'"
+                                RSSQL = RSSQL & ",'" & SqlText(If(事業名.Trim <> "", Mid(事業名, 5, 2).Trim, "")) & "'"
                                 If チェックキー年度.Trim <> "" And 事業名.Trim <> "" Then
                                     RSSQL = RSSQL & ", '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & yukou & "' AND 区分=2 AND CD='" & SqlText(事業名.Trim) & "'")) & "'"
                                 Else

@@ -112,10 +112,10 @@ Partial Public Class FPDCLASSjH30
                             SQLSTR &= ",J0001 = '" & SM事業CD.Trim.Replace("'", "''") & "'"
                             ' The code is split into three two-character parts from the untrimmed
                             ' text, so a code like 010203 gives 01, 02 and 03. A non-blank code
-                            ' shorter than six characters throws.
-                            SQLSTR &= ",J0002 = '" & If(SM事業CD.Trim <> "", SM事業CD.Substring(0, 2).Trim, "").Replace("'", "''") & "'"
-                            SQLSTR &= ",J0003 = '" & If(SM事業CD.Trim <> "", SM事業CD.Substring(2, 2).Trim, "").Replace("'", "''") & "'"
-                            SQLSTR &= ",J0004 = '" & If(SM事業CD.Trim <> "", SM事業CD.Substring(4, 2).Trim, "").Replace("'", "''") & "'"
+                            ' shorter than six characters gives shorter or empty parts.
+                            SQLSTR &= ",J0002 = '" & If(SM事業CD.Trim <> "", Mid(SM事業CD, 1, 2).Trim, "").Replace("'", "''") & "'"
+                            SQLSTR &= ",J0003 = '" & If(SM事業CD.Trim <> "", Mid(SM事業CD, 3, 2).Trim, "").Replace("'", "''") & "'"
+                            SQLSTR &= ",J0004 = '" & If(SM事業CD.Trim <> "", Mid(SM事業CD, 5, 2).Trim, "").Replace("'", "''") & "'"
                             ' f0001 is always eight characters here, so only a blank code leads to
                             ' an empty name.
                             If f0001.Trim <> "" And SM事業CD.Trim <> "" Then
@@ -197,9 +197,9 @@ Partial Public Class FPDCLASSjH30
                                 ' This repeats the SM事業CD selection, so both expressions must
                                 ' change together.
                                 SQLSTR &= ", '" & If(work各事業 = 16, f16(0), If(work各事業 = 17, f16(10), If(work各事業 = 18, f16(20), If(work各事業 = 19, f16(30), If(work各事業 = 20, f16(40), If(work各事業 = 21, f16(50), If(work各事業 = 22, f16(60), If(work各事業 = 23, f05(0), If(work各事業 = 24, f05(10), If(work各事業 = 25, f05(20), If(work各事業 = 26, f05(30), If(work各事業 = 27, f05(40), If(work各事業 = 28, f05(50), If(work各事業 = 29, f05(60), If(work各事業 = 30, f06(0), " "))))))))))))))).Trim.Replace("'", "''") & "'"    '事業CD
-                                SQLSTR &= ",'" & If(SM事業CD.Trim <> "", SM事業CD.Substring(0, 2).Trim, "").Replace("'", "''") & "'"
-                                SQLSTR &= ",'" & If(SM事業CD.Trim <> "", SM事業CD.Substring(2, 2).Trim, "").Replace("'", "''") & "'"
-                                SQLSTR &= ",'" & If(SM事業CD.Trim <> "", SM事業CD.Substring(4, 2).Trim, "").Replace("'", "''") & "'"
+                                SQLSTR &= ",'" & If(SM事業CD.Trim <> "", Mid(SM事業CD, 1, 2).Trim, "").Replace("'", "''") & "'"
+                                SQLSTR &= ",'" & If(SM事業CD.Trim <> "", Mid(SM事業CD, 3, 2).Trim, "").Replace("'", "''") & "'"
+                                SQLSTR &= ",'" & If(SM事業CD.Trim <> "", Mid(SM事業CD, 5, 2).Trim, "").Replace("'", "''") & "'"
                                 If f0001.Trim <> "" And SM事業CD.Trim <> "" Then
                                     SQLSTR &= ", '" & Replace(CStr(Refer("附表事業名", "中名称", "NENDO='" & ff0001 & "' AND 区分=2 AND CD='" & SM事業CD.Trim.Replace("'", "''") & "'")), "'", "''") & "'"
                                 Else

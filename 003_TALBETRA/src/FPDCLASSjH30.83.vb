@@ -68,14 +68,14 @@ Partial Public Class FPDCLASSjH30
                             If(BUTUCODE2 = 51, JISYFDW1(45), If(BUTUCODE2 = 52, JISYFDW1(54),
                             If(BUTUCODE2 = 53, JISYFDW3(0), If(BUTUCODE2 = 54, JISYFDW3(9), If(BUTUCODE2 = 55, JISYFDW3(18), If(BUTUCODE2 = 56, JISYFDW3(27), If(BUTUCODE2 = 57, JISYFDW3(36),
                             If(BUTUCODE2 = 58, JISYFDW3(45), If(BUTUCODE2 = 59, JISYFDW3(54),
-                            If(BUTUCODE2 = 60, JISYFDW4(0), " "))))))))))))))).Trim & "'"
+                            If(BUTUCODE2 = 60, JISYFDW4(0), " "))))))))))))))).Trim.Replace("'", "''") & "'"
 
-                            SqlWrk &= ",J0002 = '" & If(J0001.Trim <> "", J0001.Substring(0, 2).Trim, "") & "'"
-                            SqlWrk &= ",J0003 = '" & If(J0001.Trim <> "", J0001.Substring(2, 2).Trim, "") & "'"
-                            SqlWrk &= ",J0004 = '" & If(J0001.Trim <> "", J0001.Substring(4, 2).Trim, "") & "'"
+                            SqlWrk &= ",J0002 = '" & If(J0001.Trim <> "", Mid(J0001, 1, 2).Trim.Replace("'", "''"), "") & "'"
+                            SqlWrk &= ",J0003 = '" & If(J0001.Trim <> "", Mid(J0001, 3, 2).Trim.Replace("'", "''"), "") & "'"
+                            SqlWrk &= ",J0004 = '" & If(J0001.Trim <> "", Mid(J0001, 5, 2).Trim.Replace("'", "''"), "") & "'"
 
                             If WDATE1.Trim <> "" And J0001.Trim <> "" Then
-                                SqlWrk &= ",J0010 = '" & Refer("附表事業名", "中名称", "NENDO='" & NENDO01 & "' AND 区分=2 AND CD='" & J0001.Trim & "'") & "'"
+                                SqlWrk &= ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & NENDO01 & "' AND 区分=2 AND CD='" & J0001.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 SqlWrk &= ",J0010 = ''"
                             End If
@@ -169,12 +169,12 @@ Partial Public Class FPDCLASSjH30
                                 If(BUTUCODE2 = 51, JISYFDW1(45), If(BUTUCODE2 = 52, JISYFDW1(54),
                                 If(BUTUCODE2 = 53, JISYFDW3(0), If(BUTUCODE2 = 54, JISYFDW3(9), If(BUTUCODE2 = 55, JISYFDW3(18), If(BUTUCODE2 = 56, JISYFDW3(27), If(BUTUCODE2 = 57, JISYFDW3(36),
                                 If(BUTUCODE2 = 58, JISYFDW3(45), If(BUTUCODE2 = 59, JISYFDW3(54),
-                                If(BUTUCODE2 = 60, JISYFDW4(0), " "))))))))))))))).Trim & "'"
-                                SqlWrk &= ",'" & If(J0001.Trim <> "", J0001.Substring(0, 2).Trim, "") & "'"
-                                SqlWrk &= ",'" & If(J0001.Trim <> "", J0001.Substring(2, 2).Trim, "") & "'"
-                                SqlWrk &= ",'" & If(J0001.Trim <> "", J0001.Substring(4, 2).Trim, "") & "'"
+                                If(BUTUCODE2 = 60, JISYFDW4(0), " "))))))))))))))).Trim.Replace("'", "''") & "'"
+                                SqlWrk &= ",'" & If(J0001.Trim <> "", Mid(J0001, 1, 2).Trim.Replace("'", "''"), "") & "'"
+                                SqlWrk &= ",'" & If(J0001.Trim <> "", Mid(J0001, 3, 2).Trim.Replace("'", "''"), "") & "'"
+                                SqlWrk &= ",'" & If(J0001.Trim <> "", Mid(J0001, 5, 2).Trim.Replace("'", "''"), "") & "'"
                                 If WDATE1.Trim <> "" And J0001.Trim <> "" Then
-                                    SqlWrk &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & NENDO01 & "' AND 区分=2 AND CD='" & J0001.Trim & "'") & "'" ' マスタ用
+                                    SqlWrk &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & NENDO01 & "' AND 区分=2 AND CD='" & J0001.Trim.Replace("'", "''") & "'"), "'", "''") & "'" ' マスタ用
                                 Else
                                     SqlWrk &= ",''"
                                 End If

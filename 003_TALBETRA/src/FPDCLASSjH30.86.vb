@@ -109,13 +109,13 @@ Partial Public Class FPDCLASSjH30
                                       If(Val(DIVs) = 12, KYUFU(40),
                                       If(Val(DIVs) = 13, KYUFU(50),
                                       If(Val(DIVs) = 14, KYUFU(60),
-                                      If(Val(DIVs) = 15, IKENSHO(0), " "))))))))))))))).Trim & "'"
-                            sql &= ",J0002 = '" & If(J0004.Trim <> "", J0004.Substring(0, 2).Trim, "") & "'"
-                            sql &= ",J0003 = '" & If(J0004.Trim <> "", J0004.Substring(2, 2).Trim, "") & "'"
-                            sql &= ",J0004 = '" & If(J0004.Trim <> "", J0004.Substring(4, 2).Trim, "") & "'"
+                                      If(Val(DIVs) = 15, IKENSHO(0), " "))))))))))))))).Trim.Replace("'", "''") & "'"
+                            sql &= ",J0002 = '" & If(J0004.Trim <> "", Mid(J0004, 1, 2).Trim.Replace("'", "''"), "") & "'"
+                            sql &= ",J0003 = '" & If(J0004.Trim <> "", Mid(J0004, 3, 2).Trim.Replace("'", "''"), "") & "'"
+                            sql &= ",J0004 = '" & If(J0004.Trim <> "", Mid(J0004, 5, 2).Trim.Replace("'", "''"), "") & "'"
 
                             If DUMMY.Trim <> "" And J0004.Trim <> "" Then
-                                sql &= ",J0010 = '" & Refer("附表事業名", "中名称", "NENDO='" & LDATE & "' AND 区分=2 AND CD='" & J0004.Trim & "'") & "'"
+                                sql &= ",J0010 = '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & LDATE & "' AND 区分=2 AND CD='" & J0004.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 sql &= ",J0010 = ''"
                             End If
@@ -315,13 +315,13 @@ Partial Public Class FPDCLASSjH30
                                       If(Val(DIVs) = 12, KYUFU(40),
                                       If(Val(DIVs) = 13, KYUFU(50),
                                       If(Val(DIVs) = 14, KYUFU(60),
-                                      If(Val(DIVs) = 15, IKENSHO(0), " "))))))))))))))).Trim & "'"
-                                sql &= ",'" & If(J0004.Trim <> "", J0004.Substring(0, 2).Trim, "") & "'"
-                                sql &= ",'" & If(J0004.Trim <> "", J0004.Substring(2, 2).Trim, "") & "'"
-                                sql &= ",'" & If(J0004.Trim <> "", J0004.Substring(4, 2).Trim, "") & "'"
+                                      If(Val(DIVs) = 15, IKENSHO(0), " "))))))))))))))).Trim.Replace("'", "''") & "'"
+                                sql &= ",'" & If(J0004.Trim <> "", Mid(J0004, 1, 2).Trim.Replace("'", "''"), "") & "'"
+                                sql &= ",'" & If(J0004.Trim <> "", Mid(J0004, 3, 2).Trim.Replace("'", "''"), "") & "'"
+                                sql &= ",'" & If(J0004.Trim <> "", Mid(J0004, 5, 2).Trim.Replace("'", "''"), "") & "'"
 
                                 If DUMMY.Trim <> "" And J0004.Trim <> "" Then
-                                    sql &= ", '" & Refer("附表事業名", "中名称", "NENDO='" & LDATE & "' AND 区分=2 AND CD='" & J0004.Trim & "'") & "'"
+                                    sql &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & LDATE & "' AND 区分=2 AND CD='" & J0004.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                                 Else
                                     sql &= ",''"
                                 End If

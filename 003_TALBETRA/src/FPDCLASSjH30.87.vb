@@ -106,11 +106,10 @@ Partial Public Class FPDCLASSjH30
                              If(div = 26, 内容取得5(30), If(div = 27, 内容取得5(40), If(div = 28, 内容取得5(50), If(div = 29, 内容取得5(60), If(div = 30, 内容取得6(0), " "))))))))))))))).Trim, "'", "''") & "'"
                             ' When 用途 is not blank, it is split into three two-character parts for
                             ' J0002 to J0004. For example, "010203" gives "01", "02" and "03". A
-                            ' non-blank 用途 shorter than six characters makes Substring throw, and
-                            ' the exception is rethrown below.
-                            SQL = SQL & ",J0002 = '" & Replace(If(用途.Trim <> "", 用途.Substring(0, 2).Trim, ""), "'", "''") & "'"
-                            SQL = SQL & ",J0003 = '" & Replace(If(用途.Trim <> "", 用途.Substring(2, 2).Trim, ""), "'", "''") & "'"
-                            SQL = SQL & ",J0004 = '" & Replace(If(用途.Trim <> "", 用途.Substring(4, 2).Trim, ""), "'", "''") & "'"
+                            ' non-blank 用途 shorter than six characters gives shorter or empty parts.
+                            SQL = SQL & ",J0002 = '" & Replace(If(用途.Trim <> "", Mid(用途, 1, 2).Trim, ""), "'", "''") & "'"
+                            SQL = SQL & ",J0003 = '" & Replace(If(用途.Trim <> "", Mid(用途, 3, 2).Trim, ""), "'", "''") & "'"
+                            SQL = SQL & ",J0004 = '" & Replace(If(用途.Trim <> "", Mid(用途, 5, 2).Trim, ""), "'", "''") & "'"
 
                             ' The name is looked up only for a non-blank 用途; otherwise J0010 is
                             ' set to an empty string.
@@ -210,9 +209,9 @@ Partial Public Class FPDCLASSjH30
                                 SQL = SQL & ", '" & Replace(If(div = 16, 取得項目(0), If(div = 17, 取得項目(10), If(div = 18, 取得項目(20), If(div = 19, 取得項目(30), If(div = 20, 取得項目(40), _
                                  If(div = 21, 取得項目(50), If(div = 22, 取得項目(60), If(div = 23, 内容取得5(0), If(div = 24, 内容取得5(10), If(div = 25, 内容取得5(20), _
                                  If(div = 26, 内容取得5(30), If(div = 27, 内容取得5(40), If(div = 28, 内容取得5(50), If(div = 29, 内容取得5(60), If(div = 30, 内容取得6(0), " "))))))))))))))).Trim, "'", "''") & "'"
-                                SQL = SQL & ",'" & Replace(If(用途.Trim <> "", 用途.Substring(0, 2).Trim, ""), "'", "''") & "'"
-                                SQL = SQL & ",'" & Replace(If(用途.Trim <> "", 用途.Substring(2, 2).Trim, ""), "'", "''") & "'"
-                                SQL = SQL & ",'" & Replace(If(用途.Trim <> "", 用途.Substring(4, 2).Trim, ""), "'", "''") & "'"
+                                SQL = SQL & ",'" & Replace(If(用途.Trim <> "", Mid(用途, 1, 2).Trim, ""), "'", "''") & "'"
+                                SQL = SQL & ",'" & Replace(If(用途.Trim <> "", Mid(用途, 3, 2).Trim, ""), "'", "''") & "'"
+                                SQL = SQL & ",'" & Replace(If(用途.Trim <> "", Mid(用途, 5, 2).Trim, ""), "'", "''") & "'"
 
                                 If 日付.Trim <> "" And 用途.Trim <> "" Then
                                     SQL = SQL & ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" & Replace(用途.Trim, "'", "''") & "'"), "'", "''") & "'"

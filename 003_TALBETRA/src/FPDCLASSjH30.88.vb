@@ -121,11 +121,10 @@ Partial Public Class FPDCLASSjH30
                                 If(d = 60, CD(0), " "))))))))))))))).Trim, "'", "''") & "'"
                             ' J0002 to J0004 are the first three 2-character pieces of the name:
                             ' "010203" gives "01", "02", "03". A non-blank name shorter than 6
-                            ' characters makes Substring throw, which ends the whole run through
-                            ' the Catch below.
-                            strSQL += ",J0002 = " & "'" & Replace(If(w事業名.Trim <> "", w事業名.Substring(0, 2).Trim, ""), "'", "''") & "'"
-                            strSQL += ",J0003 = " & "'" & Replace(If(w事業名.Trim <> "", w事業名.Substring(2, 2).Trim, ""), "'", "''") & "'"
-                            strSQL += ",J0004 = " & "'" & Replace(If(w事業名.Trim <> "", w事業名.Substring(4, 2).Trim, ""), "'", "''") & "'"
+                            ' characters gives shorter or empty pieces.
+                            strSQL += ",J0002 = " & "'" & Replace(If(w事業名.Trim <> "", Mid(w事業名, 1, 2).Trim, ""), "'", "''") & "'"
+                            strSQL += ",J0003 = " & "'" & Replace(If(w事業名.Trim <> "", Mid(w事業名, 3, 2).Trim, ""), "'", "''") & "'"
+                            strSQL += ",J0004 = " & "'" & Replace(If(w事業名.Trim <> "", Mid(w事業名, 5, 2).Trim, ""), "'", "''") & "'"
                             '
                             '事業名E,事業番号が指定された場合は事業名も出力する・・・位置を戻すように
                             If wN_DATE.Trim <> "" And w事業名.Trim <> "" Then
@@ -333,9 +332,9 @@ Partial Public Class FPDCLASSjH30
                                     If(d = 58, HIT(45),
                                     If(d = 59, HIT(54),
                                     If(d = 60, CD(0), " "))))))))))))))).Trim, "'", "''") & "'"
-                                strSQL += "," & "'" & Replace(If(w事業名.Trim <> "", w事業名.Substring(0, 2).Trim, ""), "'", "''") & "'"
-                                strSQL += "," & "'" & Replace(If(w事業名.Trim <> "", w事業名.Substring(2, 2).Trim, ""), "'", "''") & "'"
-                                strSQL += "," & "'" & Replace(If(w事業名.Trim <> "", w事業名.Substring(4, 2).Trim, ""), "'", "''") & "'"
+                                strSQL += "," & "'" & Replace(If(w事業名.Trim <> "", Mid(w事業名, 1, 2).Trim, ""), "'", "''") & "'"
+                                strSQL += "," & "'" & Replace(If(w事業名.Trim <> "", Mid(w事業名, 3, 2).Trim, ""), "'", "''") & "'"
+                                strSQL += "," & "'" & Replace(If(w事業名.Trim <> "", Mid(w事業名, 5, 2).Trim, ""), "'", "''") & "'"
                                 If wN_DATE.Trim <> "" And w事業名.Trim <> "" Then
                                     strSQL += ", " & "'" & Replace(Refer("附表事業名", "中名称", "NENDO='" & wNENDO & "' AND 区分=" & 2 & " AND CD='" & Replace(w事業名.Trim, "'", "''") & "'"), "'", "''") & "'"
                                 Else

@@ -82,9 +82,9 @@ Partial Public Class FPDCLASSjH30
                             swEffDat = swEffDat & ",DIV = " & CStr(indexa)
                             swEffDat = swEffDat & ",CHKKEY = '" & SqlLiteralText(inpkey) & "'"
                             swEffDat = swEffDat & ",J0001 = '" & SqlLiteralText((If(inpDIV = 1, wbmn(0), If(inpDIV = 2, wbmn(10), If(inpDIV = 3, wbmn(20), If(inpDIV = 4, wbmn(30), If(inpDIV = 5, wbmn(40), If(inpDIV = 6, wbmn(50), If(inpDIV = 7, wbmn(60), If(inpDIV = 8, Fields(0), If(inpDIV = 9, Fields(10), If(inpDIV = 10, Fields(20), If(inpDIV = 11, Fields(30), If(inpDIV = 12, Fields(40), If(inpDIV = 13, Fields(50), If(inpDIV = 14, Fields(60), If(inpDIV = 15, Fields03(0), " ")))))))))))))))).Trim) & "'"
-                            swEffDat = swEffDat & ",J0002 = '" & SqlLiteralText(If(wCode.Trim <> "", wCode.Substring(0, 2).Trim, "")) & "'"
-                            swEffDat = swEffDat & ",J0003 = '" & SqlLiteralText(If(wCode.Trim <> "", wCode.Substring(2, 2).Trim, "")) & "'"
-                            swEffDat = swEffDat & ",J0004 = '" & SqlLiteralText(If(wCode.Trim <> "", wCode.Substring(4, 2).Trim, "")) & "'"
+                            swEffDat = swEffDat & ",J0002 = '" & SqlLiteralText(If(wCode.Trim <> "", Mid(wCode, 1, 2).Trim, "")) & "'"
+                            swEffDat = swEffDat & ",J0003 = '" & SqlLiteralText(If(wCode.Trim <> "", Mid(wCode, 3, 2).Trim, "")) & "'"
+                            swEffDat = swEffDat & ",J0004 = '" & SqlLiteralText(If(wCode.Trim <> "", Mid(wCode, 5, 2).Trim, "")) & "'"
 
                             If NENDOx.Trim <> "" And wCode.Trim <> "" Then
                                 swEffDat = swEffDat & ",J0010 = '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & Jij & "' AND 区分=2 AND CD='" & SqlLiteralText(wCode.Trim) & "'")) & "'"
@@ -157,9 +157,9 @@ Partial Public Class FPDCLASSjH30
                                 swEffDat = swEffDat & ",'" & SqlLiteralText(inpkey) & "'"
 
                                 swEffDat = swEffDat & ", '" & SqlLiteralText((If(inpDIV = 1, wbmn(0), If(inpDIV = 2, wbmn(10), If(inpDIV = 3, wbmn(20), If(inpDIV = 4, wbmn(30), If(inpDIV = 5, wbmn(40), If(inpDIV = 6, wbmn(50), If(inpDIV = 7, wbmn(60), If(inpDIV = 8, Fields(0), If(inpDIV = 9, Fields(10), If(inpDIV = 10, Fields(20), If(inpDIV = 11, Fields(30), If(inpDIV = 12, Fields(40), If(inpDIV = 13, Fields(50), If(inpDIV = 14, Fields(60), If(inpDIV = 15, Fields03(0), " ")))))))))))))))).Trim) & "'"
-                                swEffDat = swEffDat & ",'" & SqlLiteralText(If(wCode.Trim <> "", wCode.Substring(0, 2).Trim, "")) & "'"
-                                swEffDat = swEffDat & ",'" & SqlLiteralText(If(wCode.Trim <> "", wCode.Substring(2, 2).Trim, "")) & "'"
-                                swEffDat = swEffDat & ",'" & SqlLiteralText(If(wCode.Trim <> "", wCode.Substring(4, 2).Trim, "")) & "'"
+                                swEffDat = swEffDat & ",'" & SqlLiteralText(If(wCode.Trim <> "", Mid(wCode, 1, 2).Trim, "")) & "'"
+                                swEffDat = swEffDat & ",'" & SqlLiteralText(If(wCode.Trim <> "", Mid(wCode, 3, 2).Trim, "")) & "'"
+                                swEffDat = swEffDat & ",'" & SqlLiteralText(If(wCode.Trim <> "", Mid(wCode, 5, 2).Trim, "")) & "'"
 
                                 If NENDOx.Trim <> "" And wCode.Trim <> "" Then
                                     swEffDat = swEffDat & ", '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & Jij & "' AND 区分=2 AND CD='" & SqlLiteralText(wCode.Trim) & "'")) & "'"

@@ -44,9 +44,9 @@ Partial Public Class FPDCLASSjH30
                             str = str + ",DIV = " + CStr(i)
                             str = str + ",CHKKEY = '" + SqlLiteralText(gKEY) + "'"
                             str = str + ",J0001 = '" + SqlLiteralText(If(gDiv = 16, _05(0), If(gDiv = 17, _05(10), If(gDiv = 18, _05(20), If(gDiv = 19, _05(30), If(gDiv = 20, _05(40), If(gDiv = 21, _05(50), If(gDiv = 22, _05(60), If(gDiv = 23, _06(0), If(gDiv = 24, _06(10), If(gDiv = 25, _06(20), If(gDiv = 26, _06(30), If(gDiv = 27, _06(40), If(gDiv = 28, _06(50), If(gDiv = 29, _06(60), If(gDiv = 30, _07(0), " "))))))))))))))).Trim) + "'"
-                            str = str + ",J0002 = '" + SqlLiteralText(If(_DIV.Trim <> "", _DIV.Substring(0, 2).Trim, "")) + "'"
-                            str = str + ",J0003 = '" + SqlLiteralText(If(_DIV.Trim <> "", _DIV.Substring(2, 2).Trim, "")) + "'"
-                            str = str + ",J0004 = '" + SqlLiteralText(If(_DIV.Trim <> "", _DIV.Substring(4, 2).Trim, "")) + "'"
+                            str = str + ",J0002 = '" + SqlLiteralText(If(_DIV.Trim <> "", Mid(_DIV, 1, 2).Trim, "")) + "'"
+                            str = str + ",J0003 = '" + SqlLiteralText(If(_DIV.Trim <> "", Mid(_DIV, 3, 2).Trim, "")) + "'"
+                            str = str + ",J0004 = '" + SqlLiteralText(If(_DIV.Trim <> "", Mid(_DIV, 5, 2).Trim, "")) + "'"
                             If gDD.Trim <> "" And _DIV.Trim <> "" Then
                                 str = str + ",J0010 = '" + SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" + gDate + "' AND 区分=2 AND CD='" + SqlLiteralText(_DIV.Trim) + "'")) + "'"
                             Else
@@ -112,9 +112,9 @@ Partial Public Class FPDCLASSjH30
                                 str = str + "," + CStr(i)
                                 str = str + ",'" + SqlLiteralText(gKEY) + "'"
                                 str = str + ", '" + SqlLiteralText(If(gDiv = 16, _05(0), If(gDiv = 17, _05(10), If(gDiv = 18, _05(20), If(gDiv = 19, _05(30), If(gDiv = 20, _05(40), If(gDiv = 21, _05(50), If(gDiv = 22, _05(60), If(gDiv = 23, _06(0), If(gDiv = 24, _06(10), If(gDiv = 25, _06(20), If(gDiv = 26, _06(30), If(gDiv = 27, _06(40), If(gDiv = 28, _06(50), If(gDiv = 29, _06(60), If(gDiv = 30, _07(0), " "))))))))))))))).Trim) + "'"
-                                str = str + ",'" + SqlLiteralText(If(_DIV.Trim <> "", _DIV.Substring(0, 2).Trim, "")) + "'"
-                                str = str + ",'" + SqlLiteralText(If(_DIV.Trim <> "", _DIV.Substring(2, 2).Trim, "")) + "'"
-                                str = str + ",'" + SqlLiteralText(If(_DIV.Trim <> "", _DIV.Substring(4, 2).Trim, "")) + "'"
+                                str = str + ",'" + SqlLiteralText(If(_DIV.Trim <> "", Mid(_DIV, 1, 2).Trim, "")) + "'"
+                                str = str + ",'" + SqlLiteralText(If(_DIV.Trim <> "", Mid(_DIV, 3, 2).Trim, "")) + "'"
+                                str = str + ",'" + SqlLiteralText(If(_DIV.Trim <> "", Mid(_DIV, 5, 2).Trim, "")) + "'"
                                 If gDD.Trim <> "" And _DIV.Trim <> "" Then
                                     str = str + ", '" + SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" + gDate + "' AND 区分=2 AND CD='" + SqlLiteralText(_DIV.Trim) + "'")) + "'"
                                 Else

@@ -232,11 +232,11 @@ Partial Public Class FPDCLASSjH30
                             ))))))))))))))).Trim) & "'"
 
                             ' A non-blank code is cut into three two-character pieces for
-                            ' J0002-J0004, so "123456" gives "12", "34" and "56". Any non-blank
-                            ' code must be at least six characters long, or Substring throws.
-                            sSQLs = sSQLs & ",J0002 = '" & QuoteSqlText(If(w処遇終了月.Trim <> "", w処遇終了月.Substring(0, 2).Trim, "")) & "'"
-                            sSQLs = sSQLs & ",J0003 = '" & QuoteSqlText(If(w処遇終了月.Trim <> "", w処遇終了月.Substring(2, 2).Trim, "")) & "'"
-                            sSQLs = sSQLs & ",J0004 = '" & QuoteSqlText(If(w処遇終了月.Trim <> "", w処遇終了月.Substring(4, 2).Trim, "")) & "'"
+                            ' J0002-J0004, so "123456" gives "12", "34" and "56". A shorter
+                            ' code gives shorter or empty pieces.
+                            sSQLs = sSQLs & ",J0002 = '" & QuoteSqlText(If(w処遇終了月.Trim <> "", Mid(w処遇終了月, 1, 2).Trim, "")) & "'"
+                            sSQLs = sSQLs & ",J0003 = '" & QuoteSqlText(If(w処遇終了月.Trim <> "", Mid(w処遇終了月, 3, 2).Trim, "")) & "'"
+                            sSQLs = sSQLs & ",J0004 = '" & QuoteSqlText(If(w処遇終了月.Trim <> "", Mid(w処遇終了月, 5, 2).Trim, "")) & "'"
 
                             ' J0010 receives the 中名称 that Refer returns from 附表事業名 for this NENDO
                             ' text, 区分=2 and the division code. It is left empty when the code is
@@ -513,9 +513,9 @@ Partial Public Class FPDCLASSjH30
                                     " "
                                 ))))))))))))))).Trim) & "'"
 
-                                sSQLs = sSQLs & ",'" & QuoteSqlText(If(w処遇終了月.Trim <> "", w処遇終了月.Substring(0, 2).Trim, "")) & "'"
-                                sSQLs = sSQLs & ",'" & QuoteSqlText(If(w処遇終了月.Trim <> "", w処遇終了月.Substring(2, 2).Trim, "")) & "'"
-                                sSQLs = sSQLs & ",'" & QuoteSqlText(If(w処遇終了月.Trim <> "", w処遇終了月.Substring(4, 2).Trim, "")) & "'"
+                                sSQLs = sSQLs & ",'" & QuoteSqlText(If(w処遇終了月.Trim <> "", Mid(w処遇終了月, 1, 2).Trim, "")) & "'"
+                                sSQLs = sSQLs & ",'" & QuoteSqlText(If(w処遇終了月.Trim <> "", Mid(w処遇終了月, 3, 2).Trim, "")) & "'"
+                                sSQLs = sSQLs & ",'" & QuoteSqlText(If(w処遇終了月.Trim <> "", Mid(w処遇終了月, 5, 2).Trim, "")) & "'"
 
                                 If wNENDO3.Trim <> "" And w処遇終了月.Trim <> "" Then
                                     sSQLs = sSQLs & ", '" & QuoteSqlText(Refer("附表事業名", "中名称", "NENDO='" & wNENDO4 & "' AND 区分=2 AND CD='" & QuoteSqlText(w処遇終了月.Trim) & "'")) & "'"

@@ -124,11 +124,10 @@ Partial Public Class FPDCLASSjH30
                             SQLtext &= ",J0001 = '" & CODE_BUF.Trim.Replace("'", "''") + "'"
                             ' A non-blank code is split into three two-character parts, for
                             ' example "110203" gives "11", "02", "03". A non-blank code
-                            ' shorter than six characters makes Substring throw and ends the
-                            ' run through the Catch.
-                            SQLtext &= ",J0002 = '" & If(CODE_BUF.Trim() <> "", CODE_BUF.Substring(0, 2).Trim.Replace("'", "''"), "") & "'"
-                            SQLtext &= ",J0003 = '" & If(CODE_BUF.Trim() <> "", CODE_BUF.Substring(2, 2).Trim.Replace("'", "''"), "") & "'"
-                            SQLtext &= ",J0004 = '" & If(CODE_BUF.Trim() <> "", CODE_BUF.Substring(4, 2).Trim.Replace("'", "''"), "") & "'"
+                            ' shorter than six characters gives shorter or empty parts.
+                            SQLtext &= ",J0002 = '" & If(CODE_BUF.Trim() <> "", Mid(CODE_BUF, 1, 2).Trim.Replace("'", "''"), "") & "'"
+                            SQLtext &= ",J0003 = '" & If(CODE_BUF.Trim() <> "", Mid(CODE_BUF, 3, 2).Trim.Replace("'", "''"), "") & "'"
+                            SQLtext &= ",J0004 = '" & If(CODE_BUF.Trim() <> "", Mid(CODE_BUF, 5, 2).Trim.Replace("'", "''"), "") & "'"
                             If strTEMPNENDO.Trim <> "" And CODE_BUF.Trim <> "" Then
                                 ' The name comes from 附表事業名 for this year with 区分=2 and the
                                 ' full code as CD.
@@ -212,9 +211,9 @@ Partial Public Class FPDCLASSjH30
                                 SQLtext &= "," & div
                                 SQLtext &= ",'" & strKEY.Replace("'", "''") & "'"
                                 SQLtext &= ", '" & CODE_BUF.Trim.Replace("'", "''") + "'"
-                                SQLtext &= ",'" & If(CODE_BUF.Trim() <> "", CODE_BUF.Substring(0, 2).Trim.Replace("'", "''"), "") & "'"
-                                SQLtext &= ",'" & If(CODE_BUF.Trim() <> "", CODE_BUF.Substring(2, 2).Trim.Replace("'", "''"), "") & "'"
-                                SQLtext &= ",'" & If(CODE_BUF.Trim() <> "", CODE_BUF.Substring(4, 2).Trim.Replace("'", "''"), "") & "'"
+                                SQLtext &= ",'" & If(CODE_BUF.Trim() <> "", Mid(CODE_BUF, 1, 2).Trim.Replace("'", "''"), "") & "'"
+                                SQLtext &= ",'" & If(CODE_BUF.Trim() <> "", Mid(CODE_BUF, 3, 2).Trim.Replace("'", "''"), "") & "'"
+                                SQLtext &= ",'" & If(CODE_BUF.Trim() <> "", Mid(CODE_BUF, 5, 2).Trim.Replace("'", "''"), "") & "'"
                                 If strTEMPNENDO.Trim <> "" And CODE_BUF.Trim <> "" Then
                                     ' This lookup trims the code before matching CD.
                                     SQLtext &= ", '" & Replace(Refer("附表事業名", "中名称", "NENDO='" & strNENDO & "' AND 区分=2 AND CD='" & CODE_BUF.Trim().Replace("'", "''") & "'"), "'", "''") & "'"

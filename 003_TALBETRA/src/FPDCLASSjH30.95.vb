@@ -73,9 +73,9 @@ Partial Public Class FPDCLASSjH30
                                 SQL = SQL + ",DIV = " & DIVNO
                                 SQL = SQL + ",CHKKEY = '" + SqlStr(CHKKEY) + "'"
                                 SQL = SQL + ",J0001 = '" + SqlStr(KNo.Trim) + "'"
-                                SQL = SQL + ",J0002 = '" + SqlStr(If(KNo.Trim <> "", KNo.Substring(0, 2).Trim, "")) + "'"
-                                SQL = SQL + ",J0003 = '" + SqlStr(If(KNo.Trim <> "", KNo.Substring(2, 2).Trim, "")) + "'"
-                                SQL = SQL + ",J0004 = '" + SqlStr(If(KNo.Trim <> "", KNo.Substring(4, 2).Trim, "")) + "'"
+                                SQL = SQL + ",J0002 = '" + SqlStr(If(KNo.Trim <> "", Mid(KNo, 1, 2).Trim, "")) + "'"
+                                SQL = SQL + ",J0003 = '" + SqlStr(If(KNo.Trim <> "", Mid(KNo, 3, 2).Trim, "")) + "'"
+                                SQL = SQL + ",J0004 = '" + SqlStr(If(KNo.Trim <> "", Mid(KNo, 5, 2).Trim, "")) + "'"
                                 If YYMMDD.Trim <> "" And KNo.Trim <> "" Then
                                     SQL = SQL + ",J0010 = '" + SqlStr(Refer("附表事業名", "中名称", "NENDO='" + 年度 + "' AND 区分=2 AND CD='" + SqlStr(KNo.Trim) + "'")) + "'"
                                 Else
@@ -270,9 +270,9 @@ Partial Public Class FPDCLASSjH30
                                     SQL = SQL + "," & DIVNO
                                     SQL = SQL + ",'" + SqlStr(CHKKEY) + "'"
                                     SQL = SQL + ", '" + SqlStr(KNo.Trim) + "'"
-                                    SQL = SQL + ",'" + SqlStr(If(KNo.Trim <> "", KNo.Substring(0, 2).Trim, "")) + "'"
-                                    SQL = SQL + ",'" + SqlStr(If(KNo.Trim <> "", KNo.Substring(2, 2).Trim, "")) + "'"
-                                    SQL = SQL + ",'" + SqlStr(If(KNo.Trim <> "", KNo.Substring(4, 2).Trim, "")) + "'"
+                                    SQL = SQL + ",'" + SqlStr(If(KNo.Trim <> "", Mid(KNo, 1, 2).Trim, "")) + "'"
+                                    SQL = SQL + ",'" + SqlStr(If(KNo.Trim <> "", Mid(KNo, 3, 2).Trim, "")) + "'"
+                                    SQL = SQL + ",'" + SqlStr(If(KNo.Trim <> "", Mid(KNo, 5, 2).Trim, "")) + "'"
                                     If YYMMDD.Trim <> "" And KNo.Trim <> "" Then
                                         SQL = SQL + ", '" + SqlStr(Refer("附表事業名", "中名称", "NENDO='" + 年度 + "' AND 区分=2 AND CD='" + SqlStr(KNo.Trim) + "'")) + "'"
                                     Else

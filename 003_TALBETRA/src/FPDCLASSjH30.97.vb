@@ -57,16 +57,16 @@ Partial Public Class FPDCLASSjH30
                             '（主キー) -----------------------------------------
 
                             '事業コード
-                            sql += ",J0001 = '" & CStr(If(wDIV = 31, DAll(0), If(wDIV = 32, DAll(9), If(wDIV = 33, DAll(18), If(wDIV = 34, DAll(27), If(wDIV = 35, DAll(36), If(wDIV = 36, DAll(45), If(wDIV = 37, DAll(54), If(wDIV = 38, DAll2(0), If(wDIV = 39, DAll2(9), If(wDIV = 40, DAll2(18), If(wDIV = 41, DAll2(27), If(wDIV = 42, DAll2(36), If(wDIV = 43, DAll2(45), If(wDIV = 44, DAll2(54), If(wDIV = 45, DAll3(0), " ")))))))))))))))).Trim & "'"
+                            sql += ",J0001 = '" & CStr(If(wDIV = 31, DAll(0), If(wDIV = 32, DAll(9), If(wDIV = 33, DAll(18), If(wDIV = 34, DAll(27), If(wDIV = 35, DAll(36), If(wDIV = 36, DAll(45), If(wDIV = 37, DAll(54), If(wDIV = 38, DAll2(0), If(wDIV = 39, DAll2(9), If(wDIV = 40, DAll2(18), If(wDIV = 41, DAll2(27), If(wDIV = 42, DAll2(36), If(wDIV = 43, DAll2(45), If(wDIV = 44, DAll2(54), If(wDIV = 45, DAll3(0), " ")))))))))))))))).Trim.Replace("'", "''") & "'"
 
                             '主要事業コード
-                            sql += ",J0002 = '" & If(p9001.Trim <> "", p9001.Substring(0, 2).Trim, "") & "'"
+                            sql += ",J0002 = '" & If(p9001.Trim <> "", Mid(p9001, 1, 2).Trim.Replace("'", "''"), "") & "'"
 
                             '主要事業コード
-                            sql += ",J0003 = '" & If(p9001.Trim <> "", p9001.Substring(2, 2).Trim, "") & "'"
+                            sql += ",J0003 = '" & If(p9001.Trim <> "", Mid(p9001, 3, 2).Trim.Replace("'", "''"), "") & "'"
 
                             '細分
-                            sql += ",J0004 = '" & If(p9001.Trim <> "", p9001.Substring(4, 2).Trim, "") & "'"
+                            sql += ",J0004 = '" & If(p9001.Trim <> "", Mid(p9001, 5, 2).Trim.Replace("'", "''"), "") & "'"
 
                             '事業名称
                             If wNENDO.Trim <> "" And p9001.Trim <> "" Then
@@ -152,16 +152,16 @@ Partial Public Class FPDCLASSjH30
                                 sql += "," & Val(JISYFDW2(2, row)).ToString("000")    '保険者
                                 sql += "," & div
                                 sql += ",'" & chkKEY & "'"
-                                sql += ", '" & CStr(If(wDIV = 31, DAll(0), If(wDIV = 32, DAll(9), If(wDIV = 33, DAll(18), If(wDIV = 34, DAll(27), If(wDIV = 35, DAll(36), If(wDIV = 36, DAll(45), If(wDIV = 37, DAll(54), If(wDIV = 38, DAll2(0), If(wDIV = 39, DAll2(9), If(wDIV = 40, DAll2(18), If(wDIV = 41, DAll2(27), If(wDIV = 42, DAll2(36), If(wDIV = 43, DAll2(45), If(wDIV = 44, DAll2(54), If(wDIV = 45, DAll3(0), " ")))))))))))))))).Trim & "'"
+                                sql += ", '" & CStr(If(wDIV = 31, DAll(0), If(wDIV = 32, DAll(9), If(wDIV = 33, DAll(18), If(wDIV = 34, DAll(27), If(wDIV = 35, DAll(36), If(wDIV = 36, DAll(45), If(wDIV = 37, DAll(54), If(wDIV = 38, DAll2(0), If(wDIV = 39, DAll2(9), If(wDIV = 40, DAll2(18), If(wDIV = 41, DAll2(27), If(wDIV = 42, DAll2(36), If(wDIV = 43, DAll2(45), If(wDIV = 44, DAll2(54), If(wDIV = 45, DAll3(0), " ")))))))))))))))).Trim.Replace("'", "''") & "'"
 
                                 '主要事業コード
-                                sql += ",'" & If(p9001.Trim <> "", p9001.Substring(0, 2).Trim, "") & "'"
+                                sql += ",'" & If(p9001.Trim <> "", Mid(p9001, 1, 2).Trim.Replace("'", "''"), "") & "'"
 
                                 '主要事業コード
-                                sql += ",'" & If(p9001.Trim <> "", p9001.Substring(2, 2).Trim, "") & "'"
+                                sql += ",'" & If(p9001.Trim <> "", Mid(p9001, 3, 2).Trim.Replace("'", "''"), "") & "'"
 
                                 '細分
-                                sql += ",'" & If(p9001.Trim <> "", p9001.Substring(4, 2).Trim, "") & "'"
+                                sql += ",'" & If(p9001.Trim <> "", Mid(p9001, 5, 2).Trim.Replace("'", "''"), "") & "'"
 
                                 '事業名称
                                 If wNENDO.Trim <> "" And p9001.Trim <> "" Then

@@ -68,12 +68,11 @@ Partial Public Class FPDCLASSjH30
                             strSQL &= ",J0001 = '" & SqlQuoteText(If(wTime = 46, w上(0), If(wTime = 47, w上(9), If(wTime = 48, w上(18), If(wTime = 49, w上(27), If(wTime = 50, w上(36), If(wTime = 51, w上(45), If(wTime = 52, w上(54), If(wTime = 53, w下(0), If(wTime = 54, w下(9), If(wTime = 55, w下(18), If(wTime = 56, w下(27), If(wTime = 57, w下(36), If(wTime = 58, w下(45), If(wTime = 59, w下(54), If(wTime = 60, w最下(0), " "))))))))))))))).Trim) & "'"
                             ' The code is split into three two-character parts: characters 0–1,
                             ' 2–3 and 4–5.
-                            strSQL &= ",J0002 = '" & SqlQuoteText(If(w事業CD.Trim <> "", w事業CD.Substring(0, 2).Trim, "")) & "'"
-                            strSQL &= ",J0003 = '" & SqlQuoteText(If(w事業CD.Trim <> "", w事業CD.Substring(2, 2).Trim, "")) & "'"
-                            ' Each non-blank code must be at least six characters long. If it is
-                            ' shorter, Substring throws, the Catch rethrows, and the whole run
-                            ' stops part-way through.
-                            strSQL &= ",J0004 = '" & SqlQuoteText(If(w事業CD.Trim <> "", w事業CD.Substring(4, 2).Trim, "")) & "'"
+                            strSQL &= ",J0002 = '" & SqlQuoteText(If(w事業CD.Trim <> "", Mid(w事業CD, 1, 2).Trim, "")) & "'"
+                            strSQL &= ",J0003 = '" & SqlQuoteText(If(w事業CD.Trim <> "", Mid(w事業CD, 3, 2).Trim, "")) & "'"
+                            ' A non-blank code shorter than six characters gives shorter or empty
+                            ' parts.
+                            strSQL &= ",J0004 = '" & SqlQuoteText(If(w事業CD.Trim <> "", Mid(w事業CD, 5, 2).Trim, "")) & "'"
                             ' w年度 always has eight characters at this point, so only a blank
                             ' service code takes the Else branch.
                             If w年度.Trim <> "" And w事業CD.Trim <> "" Then
@@ -143,9 +142,9 @@ Partial Public Class FPDCLASSjH30
                                 ' The insert values follow the same slot offsets and trimming as
                                 ' the UPDATE above. Keep both in step with the column list.
                                 strSQL &= ", '" & SqlQuoteText(If(wTime = 46, w上(0), If(wTime = 47, w上(9), If(wTime = 48, w上(18), If(wTime = 49, w上(27), If(wTime = 50, w上(36), If(wTime = 51, w上(45), If(wTime = 52, w上(54), If(wTime = 53, w下(0), If(wTime = 54, w下(9), If(wTime = 55, w下(18), If(wTime = 56, w下(27), If(wTime = 57, w下(36), If(wTime = 58, w下(45), If(wTime = 59, w下(54), If(wTime = 60, w最下(0), " "))))))))))))))).Trim) & "'"
-                                strSQL &= ",'" & SqlQuoteText(If(w事業CD.Trim <> "", w事業CD.Substring(0, 2).Trim, "")) & "'"
-                                strSQL &= ",'" & SqlQuoteText(If(w事業CD.Trim <> "", w事業CD.Substring(2, 2).Trim, "")) & "'"
-                                strSQL &= ",'" & SqlQuoteText(If(w事業CD.Trim <> "", w事業CD.Substring(4, 2).Trim, "")) & "'"
+                                strSQL &= ",'" & SqlQuoteText(If(w事業CD.Trim <> "", Mid(w事業CD, 1, 2).Trim, "")) & "'"
+                                strSQL &= ",'" & SqlQuoteText(If(w事業CD.Trim <> "", Mid(w事業CD, 3, 2).Trim, "")) & "'"
+                                strSQL &= ",'" & SqlQuoteText(If(w事業CD.Trim <> "", Mid(w事業CD, 5, 2).Trim, "")) & "'"
                                 If w年度.Trim <> "" And w事業CD.Trim <> "" Then
                                     strSQL &= ", '" & SqlQuoteText(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & SqlQuoteText(w事業CD.Trim) & "'")) & "'"
                                 Else

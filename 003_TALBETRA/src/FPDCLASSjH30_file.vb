@@ -179,11 +179,10 @@ Partial Public Class FPDCLASSjH30
                             sql = sql & ",J0001 = '" & SqlText(dd_grs1.Trim) & "'"                              'dJ0001   単位(コード)
                             ' The unit code is split into three 2-character parts at positions 0,
                             ' 2 and 4 of the untrimmed value. A non-blank code shorter than six
-                            ' characters throws here, which ends the whole run through the Catch
-                            ' below.
-                            sql = sql & ",J0002 = '" & SqlText(If(dd_grs1.Trim <> "", dd_grs1.Substring(0, 2).Trim, "")) & "'"               'dJ0002   "単位1桁目"
-                            sql = sql & ",J0003 = '" & SqlText(If(dd_grs1.Trim <> "", dd_grs1.Substring(2, 2).Trim, "")) & "'"               'dJ0003   "単位2桁目"
-                            sql = sql & ",J0004 = '" & SqlText(If(dd_grs1.Trim <> "", dd_grs1.Substring(4, 2).Trim, "")) & "'"               'dJ0004   "単位3桁目"
+                            ' characters gives shorter or empty parts.
+                            sql = sql & ",J0002 = '" & SqlText(If(dd_grs1.Trim <> "", Mid(dd_grs1, 1, 2).Trim, "")) & "'"               'dJ0002   "単位1桁目"
+                            sql = sql & ",J0003 = '" & SqlText(If(dd_grs1.Trim <> "", Mid(dd_grs1, 3, 2).Trim, "")) & "'"               'dJ0003   "単位2桁目"
+                            sql = sql & ",J0004 = '" & SqlText(If(dd_grs1.Trim <> "", Mid(dd_grs1, 5, 2).Trim, "")) & "'"               'dJ0004   "単位3桁目"
 
                             '単位(略称)
                             If strNENDO.Trim <> "" And dd_grs1.Trim <> "" Then
@@ -258,9 +257,9 @@ Partial Public Class FPDCLASSjH30
                                 ' This repeats the dd_grs1 selection and writes it trimmed, the
                                 ' same value the UPDATE puts in J0001.
                                 sql = sql & ", '" & SqlText(If(dd_jigyosyono = 1, strBuf(0), If(dd_jigyosyono = 2, strBuf(10), If(dd_jigyosyono = 3, strBuf(20), If(dd_jigyosyono = 4, strBuf(30), If(dd_jigyosyono = 5, strBuf(40), If(dd_jigyosyono = 6, strBuf(50), If(dd_jigyosyono = 7, strBuf(60), If(dd_jigyosyono = 8, dd_tokubetukey1(0), If(dd_jigyosyono = 9, dd_tokubetukey1(10), If(dd_jigyosyono = 10, dd_tokubetukey2(0), If(dd_jigyosyono = 11, dd_tokubetukey2(10), If(dd_jigyosyono = 12, dd_tokubetukey2(20), If(dd_jigyosyono = 13, dd_tokubetukey2(30), If(dd_jigyosyono = 14, dd_tokubetukey2(40), If(dd_jigyosyono = 15, dd_tokubetukey2(50), If(dd_jigyosyono = 16, dd_tokubetukey2(60), If(dd_jigyosyono = 17, dd_tokubetukey3(0), If(dd_jigyosyono = 18, dd_tokubetukey3(10), " ")))))))))))))))))).Trim) & "'"        'dJ0001   単位(コード)
-                                sql = sql & ",'" & SqlText(If(dd_grs1.Trim <> "", dd_grs1.Substring(0, 2).Trim, "")) & "'"               'dJ0002   "単位1桁目"
-                                sql = sql & ",'" & SqlText(If(dd_grs1.Trim <> "", dd_grs1.Substring(2, 2).Trim, "")) & "'"               'dJ0003   "単位2桁目"
-                                sql = sql & ",'" & SqlText(If(dd_grs1.Trim <> "", dd_grs1.Substring(4, 2).Trim, "")) & "'"               'dJ0004   "単位3桁目"
+                                sql = sql & ",'" & SqlText(If(dd_grs1.Trim <> "", Mid(dd_grs1, 1, 2).Trim, "")) & "'"               'dJ0002   "単位1桁目"
+                                sql = sql & ",'" & SqlText(If(dd_grs1.Trim <> "", Mid(dd_grs1, 3, 2).Trim, "")) & "'"               'dJ0003   "単位2桁目"
+                                sql = sql & ",'" & SqlText(If(dd_grs1.Trim <> "", Mid(dd_grs1, 5, 2).Trim, "")) & "'"               'dJ0004   "単位3桁目"
 
                                 '単位略称
                                 If strNENDO.Trim <> "" And dd_grs1.Trim <> "" Then

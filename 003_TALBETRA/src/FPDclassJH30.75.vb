@@ -131,9 +131,9 @@ Partial Public Class FPDCLASSjH30
                         sql &= ",J2031 = " & Val(JISYFDW2(29, i))
 
                         sql &= ",J200101 = '" & SqlLiteralText2(JISYFDW2(30, i)) & "'"
-                        sql &= ",J200201 = '" & SqlLiteralText2(If(w対象交付金額_付_Ｐ.Trim <> "", w対象交付金額_付_Ｐ.Substring(0, 2), "")) & "'"
-                        sql &= ",J200301 = '" & SqlLiteralText2(If(w対象交付金額_付_Ｐ.Trim <> "", w対象交付金額_付_Ｐ.Substring(2, 2), "")) & "'"
-                        sql &= ",J200401 = '" & SqlLiteralText2(If(w対象交付金額_付_Ｐ.Trim <> "", w対象交付金額_付_Ｐ.Substring(4, 2), "")) & "'"
+                        sql &= ",J200201 = '" & SqlLiteralText2(If(w対象交付金額_付_Ｐ.Trim <> "", Mid(w対象交付金額_付_Ｐ, 1, 2), "")) & "'"
+                        sql &= ",J200301 = '" & SqlLiteralText2(If(w対象交付金額_付_Ｐ.Trim <> "", Mid(w対象交付金額_付_Ｐ, 3, 2), "")) & "'"
+                        sql &= ",J200401 = '" & SqlLiteralText2(If(w対象交付金額_付_Ｐ.Trim <> "", Mid(w対象交付金額_付_Ｐ, 5, 2), "")) & "'"
                         If w年月日.Trim <> "" And w対象交付金額_付_Ｐ.Trim <> "" Then
                             sql &= ",J204001 = '" & SqlLiteralText2(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlLiteralText2(w対象交付金額_付_Ｐ.Trim) & "'")) & "'"
                         Else
@@ -147,9 +147,9 @@ Partial Public Class FPDCLASSjH30
                         sql &= ",J204801 = " & Val(JISYFDW2(36, i))
 
                         sql &= ",J200102 = '" & SqlLiteralText2(JISYFDW2(37, i)) & "'"
-                        sql &= ",J200202 = '" & SqlLiteralText2(If(w対象交付決定番号_付_Ｐ.Trim <> "", w対象交付決定番号_付_Ｐ.Substring(0, 2), "")) & "'"
-                        sql &= ",J200302 = '" & SqlLiteralText2(If(w対象交付決定番号_付_Ｐ.Trim <> "", w対象交付決定番号_付_Ｐ.Substring(2, 2), "")) & "'"
-                        sql &= ",J200402 = '" & SqlLiteralText2(If(w対象交付決定番号_付_Ｐ.Trim <> "", w対象交付決定番号_付_Ｐ.Substring(4, 2), "")) & "'"
+                        sql &= ",J200202 = '" & SqlLiteralText2(If(w対象交付決定番号_付_Ｐ.Trim <> "", Mid(w対象交付決定番号_付_Ｐ, 1, 2), "")) & "'"
+                        sql &= ",J200302 = '" & SqlLiteralText2(If(w対象交付決定番号_付_Ｐ.Trim <> "", Mid(w対象交付決定番号_付_Ｐ, 3, 2), "")) & "'"
+                        sql &= ",J200402 = '" & SqlLiteralText2(If(w対象交付決定番号_付_Ｐ.Trim <> "", Mid(w対象交付決定番号_付_Ｐ, 5, 2), "")) & "'"
                         If w年月日.Trim <> "" And w対象交付決定番号_付_Ｐ.Trim <> "" Then
                             sql &= ",J204002 = '" & SqlLiteralText2(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlLiteralText2(w対象交付決定番号_付_Ｐ.Trim) & "'")) & "'"
                         Else
@@ -163,9 +163,9 @@ Partial Public Class FPDCLASSjH30
                         sql &= ",J204802 = " & Val(JISYFDW2(43, i))
 
                         sql &= ",J200103 = '" & SqlLiteralText2(JISYFDW2(44, i)) & "'"
-                        sql &= ",J200203 = '" & SqlLiteralText2(If(w対象返還年月日_付_Ｐ.Trim <> "", w対象返還年月日_付_Ｐ.Substring(0, 2), "")) & "'"
-                        sql &= ",J200303 = '" & SqlLiteralText2(If(w対象返還年月日_付_Ｐ.Trim <> "", w対象返還年月日_付_Ｐ.Substring(2, 2), "")) & "'"
-                        sql &= ",J200403 = '" & SqlLiteralText2(If(w対象返還年月日_付_Ｐ.Trim <> "", w対象返還年月日_付_Ｐ.Substring(4, 2), "")) & "'"
+                        sql &= ",J200203 = '" & SqlLiteralText2(If(w対象返還年月日_付_Ｐ.Trim <> "", Mid(w対象返還年月日_付_Ｐ, 1, 2), "")) & "'"
+                        sql &= ",J200303 = '" & SqlLiteralText2(If(w対象返還年月日_付_Ｐ.Trim <> "", Mid(w対象返還年月日_付_Ｐ, 3, 2), "")) & "'"
+                        sql &= ",J200403 = '" & SqlLiteralText2(If(w対象返還年月日_付_Ｐ.Trim <> "", Mid(w対象返還年月日_付_Ｐ, 5, 2), "")) & "'"
                         If w年月日.Trim <> "" And w対象返還年月日_付_Ｐ.Trim <> "" Then
                             sql &= ",J204003 = '" & SqlLiteralText2(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlLiteralText2(w対象返還年月日_付_Ｐ.Trim) & "'")) & "'"
                         Else
@@ -179,9 +179,9 @@ Partial Public Class FPDCLASSjH30
                         sql &= ",J204803 = " & Val(JISYFDW2(50, i))
 
                         sql &= ",J200104 = '" & SqlLiteralText2(JISYFDW2(51, i)) & "'"
-                        sql &= ",J200204 = '" & SqlLiteralText2(If(w対象返還額_付_Ｐ.Trim <> "", w対象返還額_付_Ｐ.Substring(0, 2), "")) & "'"
-                        sql &= ",J200304 = '" & SqlLiteralText2(If(w対象返還額_付_Ｐ.Trim <> "", w対象返還額_付_Ｐ.Substring(2, 2), "")) & "'"
-                        sql &= ",J200404 = '" & SqlLiteralText2(If(w対象返還額_付_Ｐ.Trim <> "", w対象返還額_付_Ｐ.Substring(4, 2), "")) & "'"
+                        sql &= ",J200204 = '" & SqlLiteralText2(If(w対象返還額_付_Ｐ.Trim <> "", Mid(w対象返還額_付_Ｐ, 1, 2), "")) & "'"
+                        sql &= ",J200304 = '" & SqlLiteralText2(If(w対象返還額_付_Ｐ.Trim <> "", Mid(w対象返還額_付_Ｐ, 3, 2), "")) & "'"
+                        sql &= ",J200404 = '" & SqlLiteralText2(If(w対象返還額_付_Ｐ.Trim <> "", Mid(w対象返還額_付_Ｐ, 5, 2), "")) & "'"
                         If w年月日.Trim <> "" And w対象返還額_付_Ｐ.Trim <> "" Then
                             sql &= ",J204004 = '" & SqlLiteralText2(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlLiteralText2(w対象返還額_付_Ｐ.Trim) & "'")) & "'"
                         Else
@@ -195,9 +195,9 @@ Partial Public Class FPDCLASSjH30
                         sql &= ",J204804 = " & Val(JISYFDW2(57, i))
 
                         sql &= ",J200105 = '" & SqlLiteralText2(strArray02031(0)) & "'"
-                        sql &= ",J200205 = '" & SqlLiteralText2(If(w返還年月日_付１_Ｐ.Trim <> "", w返還年月日_付１_Ｐ.Substring(0, 2), "")) & "'"
-                        sql &= ",J200305 = '" & SqlLiteralText2(If(w返還年月日_付１_Ｐ.Trim <> "", w返還年月日_付１_Ｐ.Substring(2, 2), "")) & "'"
-                        sql &= ",J200405 = '" & SqlLiteralText2(If(w返還年月日_付１_Ｐ.Trim <> "", w返還年月日_付１_Ｐ.Substring(4, 2), "")) & "'"
+                        sql &= ",J200205 = '" & SqlLiteralText2(If(w返還年月日_付１_Ｐ.Trim <> "", Mid(w返還年月日_付１_Ｐ, 1, 2), "")) & "'"
+                        sql &= ",J200305 = '" & SqlLiteralText2(If(w返還年月日_付１_Ｐ.Trim <> "", Mid(w返還年月日_付１_Ｐ, 3, 2), "")) & "'"
+                        sql &= ",J200405 = '" & SqlLiteralText2(If(w返還年月日_付１_Ｐ.Trim <> "", Mid(w返還年月日_付１_Ｐ, 5, 2), "")) & "'"
                         If w年月日.Trim <> "" And w返還年月日_付１_Ｐ.Trim <> "" Then
                             sql &= ",J204005 = '" & SqlLiteralText2(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlLiteralText2(w返還年月日_付１_Ｐ.Trim) & "'")) & "'"
                         Else
@@ -211,9 +211,9 @@ Partial Public Class FPDCLASSjH30
                         sql &= ",J204805 = " & Val(strArray02031(6))
 
                         sql &= ",J200106 = '" & SqlLiteralText2(strArray02031(7)) & "'"
-                        sql &= ",J200206 = '" & SqlLiteralText2(If(w返還年月日_付２_Ｐ.Trim <> "", w返還年月日_付２_Ｐ.Substring(0, 2), "")) & "'"
-                        sql &= ",J200306 = '" & SqlLiteralText2(If(w返還年月日_付２_Ｐ.Trim <> "", w返還年月日_付２_Ｐ.Substring(2, 2), "")) & "'"
-                        sql &= ",J200406 = '" & SqlLiteralText2(If(w返還年月日_付２_Ｐ.Trim <> "", w返還年月日_付２_Ｐ.Substring(4, 2), "")) & "'"
+                        sql &= ",J200206 = '" & SqlLiteralText2(If(w返還年月日_付２_Ｐ.Trim <> "", Mid(w返還年月日_付２_Ｐ, 1, 2), "")) & "'"
+                        sql &= ",J200306 = '" & SqlLiteralText2(If(w返還年月日_付２_Ｐ.Trim <> "", Mid(w返還年月日_付２_Ｐ, 3, 2), "")) & "'"
+                        sql &= ",J200406 = '" & SqlLiteralText2(If(w返還年月日_付２_Ｐ.Trim <> "", Mid(w返還年月日_付２_Ｐ, 5, 2), "")) & "'"
                         If w年月日.Trim <> "" And w返還年月日_付２_Ｐ.Trim <> "" Then
                             sql &= ",J204006 = '" & SqlLiteralText2(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlLiteralText2(w返還年月日_付２_Ｐ.Trim) & "'")) & "'"
                         Else
@@ -227,9 +227,9 @@ Partial Public Class FPDCLASSjH30
                         sql &= ",J204806 = " & Val(strArray02031(13))
 
                         sql &= ",J200107 = '" & SqlLiteralText2(strArray02031(14)) & "'"
-                        sql &= ",J200207 = '" & SqlLiteralText2(If(w返還年月日_付３_Ｐ.Trim <> "", w返還年月日_付３_Ｐ.Substring(0, 2), "")) & "'"
-                        sql &= ",J200307 = '" & SqlLiteralText2(If(w返還年月日_付３_Ｐ.Trim <> "", w返還年月日_付３_Ｐ.Substring(2, 2), "")) & "'"
-                        sql &= ",J200407 = '" & SqlLiteralText2(If(w返還年月日_付３_Ｐ.Trim <> "", w返還年月日_付３_Ｐ.Substring(4, 2), "")) & "'"
+                        sql &= ",J200207 = '" & SqlLiteralText2(If(w返還年月日_付３_Ｐ.Trim <> "", Mid(w返還年月日_付３_Ｐ, 1, 2), "")) & "'"
+                        sql &= ",J200307 = '" & SqlLiteralText2(If(w返還年月日_付３_Ｐ.Trim <> "", Mid(w返還年月日_付３_Ｐ, 3, 2), "")) & "'"
+                        sql &= ",J200407 = '" & SqlLiteralText2(If(w返還年月日_付３_Ｐ.Trim <> "", Mid(w返還年月日_付３_Ｐ, 5, 2), "")) & "'"
                         If w年月日.Trim <> "" And w返還年月日_付３_Ｐ.Trim <> "" Then
                             sql &= ",J204007 = '" & SqlLiteralText2(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlLiteralText2(w返還年月日_付３_Ｐ.Trim) & "'")) & "'"
                         Else
@@ -395,9 +395,9 @@ Partial Public Class FPDCLASSjH30
                             sql &= "," & Val(JISYFDW2(29, i))
 
                             sql &= ", '" & SqlLiteralText2(JISYFDW2(30, i)) & "'"
-                            sql &= ",'" & SqlLiteralText2(If(w対象交付金額_付_Ｐ.Trim <> "", w対象交付金額_付_Ｐ.Substring(0, 2), "")) & "'"
-                            sql &= ",'" & SqlLiteralText2(If(w対象交付金額_付_Ｐ.Trim <> "", w対象交付金額_付_Ｐ.Substring(2, 2), "")) & "'"
-                            sql &= ",'" & SqlLiteralText2(If(w対象交付金額_付_Ｐ.Trim <> "", w対象交付金額_付_Ｐ.Substring(4, 2), "")) & "'"
+                            sql &= ",'" & SqlLiteralText2(If(w対象交付金額_付_Ｐ.Trim <> "", Mid(w対象交付金額_付_Ｐ, 1, 2), "")) & "'"
+                            sql &= ",'" & SqlLiteralText2(If(w対象交付金額_付_Ｐ.Trim <> "", Mid(w対象交付金額_付_Ｐ, 3, 2), "")) & "'"
+                            sql &= ",'" & SqlLiteralText2(If(w対象交付金額_付_Ｐ.Trim <> "", Mid(w対象交付金額_付_Ｐ, 5, 2), "")) & "'"
                             If w年月日.Trim <> "" And w対象交付金額_付_Ｐ.Trim <> "" Then
                                 sql &= ", '" & SqlLiteralText2(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlLiteralText2(w対象交付金額_付_Ｐ.Trim) & "'")) & "'"
                             Else
@@ -411,9 +411,9 @@ Partial Public Class FPDCLASSjH30
                             sql &= "," & Val(JISYFDW2(36, i))
 
                             sql &= ", '" & SqlLiteralText2(JISYFDW2(37, i)) & "'"
-                            sql &= ",'" & SqlLiteralText2(If(w対象交付決定番号_付_Ｐ.Trim <> "", w対象交付決定番号_付_Ｐ.Substring(0, 2), "")) & "'"
-                            sql &= ",'" & SqlLiteralText2(If(w対象交付決定番号_付_Ｐ.Trim <> "", w対象交付決定番号_付_Ｐ.Substring(2, 2), "")) & "'"
-                            sql &= ",'" & SqlLiteralText2(If(w対象交付決定番号_付_Ｐ.Trim <> "", w対象交付決定番号_付_Ｐ.Substring(4, 2), "")) & "'"
+                            sql &= ",'" & SqlLiteralText2(If(w対象交付決定番号_付_Ｐ.Trim <> "", Mid(w対象交付決定番号_付_Ｐ, 1, 2), "")) & "'"
+                            sql &= ",'" & SqlLiteralText2(If(w対象交付決定番号_付_Ｐ.Trim <> "", Mid(w対象交付決定番号_付_Ｐ, 3, 2), "")) & "'"
+                            sql &= ",'" & SqlLiteralText2(If(w対象交付決定番号_付_Ｐ.Trim <> "", Mid(w対象交付決定番号_付_Ｐ, 5, 2), "")) & "'"
                             If w年月日.Trim <> "" And w対象交付決定番号_付_Ｐ.Trim <> "" Then
                                 sql &= ", '" & SqlLiteralText2(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlLiteralText2(w対象交付決定番号_付_Ｐ.Trim) & "'")) & "'"
                             Else
@@ -427,9 +427,9 @@ Partial Public Class FPDCLASSjH30
                             sql &= "," & Val(JISYFDW2(43, i))
 
                             sql &= ", '" & SqlLiteralText2(JISYFDW2(44, i)) & "'"
-                            sql &= ",'" & SqlLiteralText2(If(w対象返還年月日_付_Ｐ.Trim <> "", w対象返還年月日_付_Ｐ.Substring(0, 2), "")) & "'"
-                            sql &= ",'" & SqlLiteralText2(If(w対象返還年月日_付_Ｐ.Trim <> "", w対象返還年月日_付_Ｐ.Substring(2, 2), "")) & "'"
-                            sql &= ",'" & SqlLiteralText2(If(w対象返還年月日_付_Ｐ.Trim <> "", w対象返還年月日_付_Ｐ.Substring(4, 2), "")) & "'"
+                            sql &= ",'" & SqlLiteralText2(If(w対象返還年月日_付_Ｐ.Trim <> "", Mid(w対象返還年月日_付_Ｐ, 1, 2), "")) & "'"
+                            sql &= ",'" & SqlLiteralText2(If(w対象返還年月日_付_Ｐ.Trim <> "", Mid(w対象返還年月日_付_Ｐ, 3, 2), "")) & "'"
+                            sql &= ",'" & SqlLiteralText2(If(w対象返還年月日_付_Ｐ.Trim <> "", Mid(w対象返還年月日_付_Ｐ, 5, 2), "")) & "'"
                             If w年月日.Trim <> "" And w対象返還年月日_付_Ｐ.Trim <> "" Then
                                 sql &= ", '" & SqlLiteralText2(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlLiteralText2(w対象返還年月日_付_Ｐ.Trim) & "'")) & "'"
                             Else
@@ -443,9 +443,9 @@ Partial Public Class FPDCLASSjH30
                             sql &= "," & Val(JISYFDW2(50, i))
 
                             sql &= ", '" & SqlLiteralText2(JISYFDW2(51, i)) & "'"
-                            sql &= ",'" & SqlLiteralText2(If(w対象返還額_付_Ｐ.Trim <> "", w対象返還額_付_Ｐ.Substring(0, 2), "")) & "'"
-                            sql &= ",'" & SqlLiteralText2(If(w対象返還額_付_Ｐ.Trim <> "", w対象返還額_付_Ｐ.Substring(2, 2), "")) & "'"
-                            sql &= ",'" & SqlLiteralText2(If(w対象返還額_付_Ｐ.Trim <> "", w対象返還額_付_Ｐ.Substring(4, 2), "")) & "'"
+                            sql &= ",'" & SqlLiteralText2(If(w対象返還額_付_Ｐ.Trim <> "", Mid(w対象返還額_付_Ｐ, 1, 2), "")) & "'"
+                            sql &= ",'" & SqlLiteralText2(If(w対象返還額_付_Ｐ.Trim <> "", Mid(w対象返還額_付_Ｐ, 3, 2), "")) & "'"
+                            sql &= ",'" & SqlLiteralText2(If(w対象返還額_付_Ｐ.Trim <> "", Mid(w対象返還額_付_Ｐ, 5, 2), "")) & "'"
                             If w年月日.Trim <> "" And w対象返還額_付_Ｐ.Trim <> "" Then
                                 sql &= ", '" & SqlLiteralText2(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlLiteralText2(w対象返還額_付_Ｐ.Trim) & "'")) & "'"
                             Else
@@ -459,9 +459,9 @@ Partial Public Class FPDCLASSjH30
                             sql &= "," & Val(JISYFDW2(57, i))
 
                             sql &= ", '" & SqlLiteralText2(strArray02031(0)) & "'"
-                            sql &= ",'" & SqlLiteralText2(If(w返還年月日_付１_Ｐ.Trim <> "", w返還年月日_付１_Ｐ.Substring(0, 2), "")) & "'"
-                            sql &= ",'" & SqlLiteralText2(If(w返還年月日_付１_Ｐ.Trim <> "", w返還年月日_付１_Ｐ.Substring(2, 2), "")) & "'"
-                            sql &= ",'" & SqlLiteralText2(If(w返還年月日_付１_Ｐ.Trim <> "", w返還年月日_付１_Ｐ.Substring(4, 2), "")) & "'"
+                            sql &= ",'" & SqlLiteralText2(If(w返還年月日_付１_Ｐ.Trim <> "", Mid(w返還年月日_付１_Ｐ, 1, 2), "")) & "'"
+                            sql &= ",'" & SqlLiteralText2(If(w返還年月日_付１_Ｐ.Trim <> "", Mid(w返還年月日_付１_Ｐ, 3, 2), "")) & "'"
+                            sql &= ",'" & SqlLiteralText2(If(w返還年月日_付１_Ｐ.Trim <> "", Mid(w返還年月日_付１_Ｐ, 5, 2), "")) & "'"
                             If w年月日.Trim <> "" And w返還年月日_付１_Ｐ.Trim <> "" Then
                                 sql &= ", '" & SqlLiteralText2(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlLiteralText2(w返還年月日_付１_Ｐ.Trim) & "'")) & "'"
                             Else
@@ -475,9 +475,9 @@ Partial Public Class FPDCLASSjH30
                             sql &= "," & Val(strArray02031(6))
 
                             sql &= ", '" & SqlLiteralText2(strArray02031(7)) & "'"
-                            sql &= ",'" & SqlLiteralText2(If(w返還年月日_付２_Ｐ.Trim <> "", w返還年月日_付２_Ｐ.Substring(0, 2), "")) & "'"
-                            sql &= ",'" & SqlLiteralText2(If(w返還年月日_付２_Ｐ.Trim <> "", w返還年月日_付２_Ｐ.Substring(2, 2), "")) & "'"
-                            sql &= ",'" & SqlLiteralText2(If(w返還年月日_付２_Ｐ.Trim <> "", w返還年月日_付２_Ｐ.Substring(4, 2), "")) & "'"
+                            sql &= ",'" & SqlLiteralText2(If(w返還年月日_付２_Ｐ.Trim <> "", Mid(w返還年月日_付２_Ｐ, 1, 2), "")) & "'"
+                            sql &= ",'" & SqlLiteralText2(If(w返還年月日_付２_Ｐ.Trim <> "", Mid(w返還年月日_付２_Ｐ, 3, 2), "")) & "'"
+                            sql &= ",'" & SqlLiteralText2(If(w返還年月日_付２_Ｐ.Trim <> "", Mid(w返還年月日_付２_Ｐ, 5, 2), "")) & "'"
                             If w年月日.Trim <> "" And w返還年月日_付２_Ｐ.Trim <> "" Then
                                 sql &= ", '" & SqlLiteralText2(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlLiteralText2(w返還年月日_付２_Ｐ.Trim) & "'")) & "'"
                             Else
@@ -491,9 +491,9 @@ Partial Public Class FPDCLASSjH30
                             sql &= "," & Val(strArray02031(13))
 
                             sql &= ", '" & SqlLiteralText2(strArray02031(14)) & "'"
-                            sql &= ",'" & SqlLiteralText2(If(w返還年月日_付３_Ｐ.Trim <> "", w返還年月日_付３_Ｐ.Substring(0, 2), "")) & "'"
-                            sql &= ",'" & SqlLiteralText2(If(w返還年月日_付３_Ｐ.Trim <> "", w返還年月日_付３_Ｐ.Substring(2, 2), "")) & "'"
-                            sql &= ",'" & SqlLiteralText2(If(w返還年月日_付３_Ｐ.Trim <> "", w返還年月日_付３_Ｐ.Substring(4, 2), "")) & "'"
+                            sql &= ",'" & SqlLiteralText2(If(w返還年月日_付３_Ｐ.Trim <> "", Mid(w返還年月日_付３_Ｐ, 1, 2), "")) & "'"
+                            sql &= ",'" & SqlLiteralText2(If(w返還年月日_付３_Ｐ.Trim <> "", Mid(w返還年月日_付３_Ｐ, 3, 2), "")) & "'"
+                            sql &= ",'" & SqlLiteralText2(If(w返還年月日_付３_Ｐ.Trim <> "", Mid(w返還年月日_付３_Ｐ, 5, 2), "")) & "'"
                             If w年月日.Trim <> "" And w返還年月日_付３_Ｐ.Trim <> "" Then
                                 sql &= ", '" & SqlLiteralText2(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlLiteralText2(w返還年月日_付３_Ｐ.Trim) & "'")) & "'"
                             Else

@@ -162,9 +162,9 @@ Partial Public Class FPDCLASSjH30
                         wk = wk & ",J0001 = '" & wARH.Trim.Replace("'", "''") & "'"      '事業所
                         ' The code is split into three two-character parts; for example, "131201"
                         ' gives "13", "12" and "01". A blank code leaves all three parts empty.
-                        wk = wk & ",J0002 = '" & (If(wARH.Trim <> "", wARH.Substring(0, 2).Trim, "")).Replace("'", "''") & "'"      '行政所
-                        wk = wk & ",J0003 = '" & (If(wARH.Trim <> "", wARH.Substring(2, 2).Trim, "")).Replace("'", "''") & "'"      '利用圏域
-                        wk = wk & ",J0004 = '" & (If(wARH.Trim <> "", wARH.Substring(4, 2).Trim, "")).Replace("'", "''") & "'"      '市町村・保険者等
+                        wk = wk & ",J0002 = '" & (If(wARH.Trim <> "", Mid(wARH, 1, 2).Trim, "")).Replace("'", "''") & "'"      '行政所
+                        wk = wk & ",J0003 = '" & (If(wARH.Trim <> "", Mid(wARH, 3, 2).Trim, "")).Replace("'", "''") & "'"      '利用圏域
+                        wk = wk & ",J0004 = '" & (If(wARH.Trim <> "", Mid(wARH, 5, 2).Trim, "")).Replace("'", "''") & "'"      '市町村・保険者等
                         ' bDATE is never blank here, so only a blank code leaves the name empty.
                         If bDATE.Trim <> "" And wARH.Trim <> "" Then
                             ' The name is looked up by the year text, 区分 2 and the code. If Refer
@@ -366,9 +366,9 @@ Partial Public Class FPDCLASSjH30
                             wk = wk & "," & wDIV   '区分
                             wk = wk & ",'" & wKEY.Replace("'", "''") & "'"      'キー
                             wk = wk & ", '" & wARH.Trim.Replace("'", "''") & "'"    '事業所
-                            wk = wk & ",'" & (If(wARH.Trim <> "", wARH.Substring(0, 2).Trim, "")).Replace("'", "''") & "'"      '行政所
-                            wk = wk & ",'" & (If(wARH.Trim <> "", wARH.Substring(2, 2).Trim, "")).Replace("'", "''") & "'"      '利用圏域
-                            wk = wk & ",'" & (If(wARH.Trim <> "", wARH.Substring(4, 2).Trim, "")).Replace("'", "''") & "'"      '市町村・保険者等
+                            wk = wk & ",'" & (If(wARH.Trim <> "", Mid(wARH, 1, 2).Trim, "")).Replace("'", "''") & "'"      '行政所
+                            wk = wk & ",'" & (If(wARH.Trim <> "", Mid(wARH, 3, 2).Trim, "")).Replace("'", "''") & "'"      '利用圏域
+                            wk = wk & ",'" & (If(wARH.Trim <> "", Mid(wARH, 5, 2).Trim, "")).Replace("'", "''") & "'"      '市町村・保険者等
                             If bDATE.Trim <> "" And wARH.Trim <> "" Then
                                 ' This lookup uses the trimmed code, as the UPDATE path does.
                                 wk = wk & ", '" & (Refer("附表事業名", "中名称", "NENDO='" & b年月 & "' AND 区分=2 AND CD='" & wARH.Trim.Replace("'", "''") & "'") & "").Replace("'", "''") & "'"      '名称

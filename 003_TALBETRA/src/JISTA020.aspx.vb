@@ -91,13 +91,12 @@ Partial Public Class FPDCLASSjH30
                         major_sql1 = major_sql1 & ",J2021 = " & Val(JISYFDW2(8, i)) & "" '第１回実施月
                         major_sql1 = major_sql1 & ",J2031 = " & Val(JISYFDW2(9, i)) & "" '開催回数
                         major_sql1 = major_sql1 & ",J200101 = '" & sqlq(JISYFDW2(10, i)) & "'" & "" '項目１事業番号
-                        ' A non-blank project number is cut into three two-character parts, so it
-                        ' must have at least six characters. A shorter one throws, and the whole
-                        ' run stops at this record. A project number of Nothing also throws at
-                        ' Trim. The same rule holds for all seven projects.
-                        major_sql1 = major_sql1 & ",J200201 = '" & sqlq(If(J200101.Trim <> "", J200101.Substring(0, 2), "")) & "'" & "" '項目１事業種別番号１桁目
-                        major_sql1 = major_sql1 & ",J200301 = '" & sqlq(If(J200101.Trim <> "", J200101.Substring(2, 2), "")) & "'" & "" '項目１事業種別番号２桁目
-                        major_sql1 = major_sql1 & ",J200401 = '" & sqlq(If(J200101.Trim <> "", J200101.Substring(4, 2), "")) & "'" & "" '項目１事業内容番号
+                        ' A non-blank project number is cut into three two-character parts. A
+                        ' shorter one gives shorter or empty parts. A project number of Nothing
+                        ' throws at Trim. The same rule holds for all seven projects.
+                        major_sql1 = major_sql1 & ",J200201 = '" & sqlq(If(J200101.Trim <> "", Mid(J200101, 1, 2), "")) & "'" & "" '項目１事業種別番号１桁目
+                        major_sql1 = major_sql1 & ",J200301 = '" & sqlq(If(J200101.Trim <> "", Mid(J200101, 3, 2), "")) & "'" & "" '項目１事業種別番号２桁目
+                        major_sql1 = major_sql1 & ",J200401 = '" & sqlq(If(J200101.Trim <> "", Mid(J200101, 5, 2), "")) & "'" & "" '項目１事業内容番号
                         ' The name is looked up only for a non-blank project number. The lookup
                         ' reads 附表事業名 for the same NENDO with 区分=2, matched on the trimmed number.
                         ' A blank number stores an empty name.
@@ -113,9 +112,9 @@ Partial Public Class FPDCLASSjH30
                         major_sql1 = major_sql1 & ",J204401 = " & Val(JISYFDW2(12, i)) / 100000 & "" '項目１所要額
                         major_sql1 = major_sql1 & ",J204501 = " & Val(JISYFDW2(13, i)) & "" '項目１参加率
                         major_sql1 = major_sql1 & ",J200102 = '" & sqlq(JISYFDW2(14, i)) & "'" & "" '項目２事業番号
-                        major_sql1 = major_sql1 & ",J200202 = '" & sqlq(If(J200102.Trim <> "", J200102.Substring(0, 2), "")) & "'" & "" '項目２事業種別番号１桁目
-                        major_sql1 = major_sql1 & ",J200302 = '" & sqlq(If(J200102.Trim <> "", J200102.Substring(2, 2), "")) & "'" & "" '項目２事業種別番号２桁目
-                        major_sql1 = major_sql1 & ",J200402 = '" & sqlq(If(J200102.Trim <> "", J200102.Substring(4, 2), "")) & "'" & "" '項目２事業内容番号
+                        major_sql1 = major_sql1 & ",J200202 = '" & sqlq(If(J200102.Trim <> "", Mid(J200102, 1, 2), "")) & "'" & "" '項目２事業種別番号１桁目
+                        major_sql1 = major_sql1 & ",J200302 = '" & sqlq(If(J200102.Trim <> "", Mid(J200102, 3, 2), "")) & "'" & "" '項目２事業種別番号２桁目
+                        major_sql1 = major_sql1 & ",J200402 = '" & sqlq(If(J200102.Trim <> "", Mid(J200102, 5, 2), "")) & "'" & "" '項目２事業内容番号
                         If Not (w_nendo.Trim = "" Or J200102.Trim = "") Then
                             major_sql1 = major_sql1 & ",J204002 = '" & sqlq(Refer("附表事業名", "中名称", "NENDO='" & 全角日付 & "' AND 区分=2 AND CD='" & sqlq(J200102.Trim) & "'")) & "'" '項目２事業名称
                         Else
@@ -125,9 +124,9 @@ Partial Public Class FPDCLASSjH30
                         major_sql1 = major_sql1 & ",J204402 = " & Val(JISYFDW2(16, i)) / 100000 & "" '項目２所要額
                         major_sql1 = major_sql1 & ",J204502 = " & Val(JISYFDW2(17, i)) & "" '項目２参加率
                         major_sql1 = major_sql1 & ",J200103 = '" & sqlq(JISYFDW2(18, i)) & "'" & "" '項目３事業番号
-                        major_sql1 = major_sql1 & ",J200203 = '" & sqlq(If(J200103.Trim <> "", J200103.Substring(0, 2), "")) & "'" & "" '項目３事業種別番号１桁目
-                        major_sql1 = major_sql1 & ",J200303 = '" & sqlq(If(J200103.Trim <> "", J200103.Substring(2, 2), "")) & "'" & "" '項目３事業種別番号２桁目
-                        major_sql1 = major_sql1 & ",J200403 = '" & sqlq(If(J200103.Trim <> "", J200103.Substring(4, 2), "")) & "'" & "" '項目３事業内容番号
+                        major_sql1 = major_sql1 & ",J200203 = '" & sqlq(If(J200103.Trim <> "", Mid(J200103, 1, 2), "")) & "'" & "" '項目３事業種別番号１桁目
+                        major_sql1 = major_sql1 & ",J200303 = '" & sqlq(If(J200103.Trim <> "", Mid(J200103, 3, 2), "")) & "'" & "" '項目３事業種別番号２桁目
+                        major_sql1 = major_sql1 & ",J200403 = '" & sqlq(If(J200103.Trim <> "", Mid(J200103, 5, 2), "")) & "'" & "" '項目３事業内容番号
                         If Not (w_nendo.Trim = "" Or J200103.Trim = "") Then
                             major_sql1 = major_sql1 & ",J204003 = '" & sqlq(Refer("附表事業名", "中名称", "NENDO='" & 全角日付 & "' AND 区分=2 AND CD='" & sqlq(J200103.Trim) & "'")) & "'" '項目３事業名称
                         Else
@@ -137,9 +136,9 @@ Partial Public Class FPDCLASSjH30
                         major_sql1 = major_sql1 & ",J204403 = " & Val(JISYFDW2(20, i)) / 100000 & "" '項目３所要額
                         major_sql1 = major_sql1 & ",J204503 = " & Val(JISYFDW2(21, i)) & "" '項目３参加率
                         major_sql1 = major_sql1 & ",J200104 = '" & sqlq(JISYFDW2(22, i)) & "'" & "" '項目４事業番号
-                        major_sql1 = major_sql1 & ",J200204 = '" & sqlq(If(J200104.Trim <> "", J200104.Substring(0, 2), "")) & "'" & "" '項目４事業種別番号１桁目
-                        major_sql1 = major_sql1 & ",J200304 = '" & sqlq(If(J200104.Trim <> "", J200104.Substring(2, 2), "")) & "'" & "" '項目４事業種別番号２桁目
-                        major_sql1 = major_sql1 & ",J200404 = '" & sqlq(If(J200104.Trim <> "", J200104.Substring(4, 2), "")) & "'" & "" '項目４事業内容番号
+                        major_sql1 = major_sql1 & ",J200204 = '" & sqlq(If(J200104.Trim <> "", Mid(J200104, 1, 2), "")) & "'" & "" '項目４事業種別番号１桁目
+                        major_sql1 = major_sql1 & ",J200304 = '" & sqlq(If(J200104.Trim <> "", Mid(J200104, 3, 2), "")) & "'" & "" '項目４事業種別番号２桁目
+                        major_sql1 = major_sql1 & ",J200404 = '" & sqlq(If(J200104.Trim <> "", Mid(J200104, 5, 2), "")) & "'" & "" '項目４事業内容番号
                         If Not (w_nendo.Trim = "" Or J200104.Trim = "") Then
                             major_sql1 = major_sql1 & ",J204004 = '" & sqlq(Refer("附表事業名", "中名称", "NENDO='" & 全角日付 & "' AND 区分=2 AND CD='" & sqlq(J200104.Trim) & "'")) & "'" '項目４事業名称
                         Else
@@ -149,9 +148,9 @@ Partial Public Class FPDCLASSjH30
                         major_sql1 = major_sql1 & ",J204404 = " & Val(JISYFDW2(24, i)) / 100000 & "" '項目４所要額
                         major_sql1 = major_sql1 & ",J204504 = " & Val(JISYFDW2(25, i)) & "" '項目４参加率
                         major_sql1 = major_sql1 & ",J200105 = '" & sqlq(JISYFDW2(26, i)) & "'" & "" '項目５事業番号
-                        major_sql1 = major_sql1 & ",J200205 = '" & sqlq(If(J200105.Trim <> "", J200105.Substring(0, 2), "")) & "'" & "" '項目５事業種別番号１桁目
-                        major_sql1 = major_sql1 & ",J200305 = '" & sqlq(If(J200105.Trim <> "", J200105.Substring(2, 2), "")) & "'" & "" '項目５事業種別番号２桁目
-                        major_sql1 = major_sql1 & ",J200405 = '" & sqlq(If(J200105.Trim <> "", J200105.Substring(4, 2), "")) & "'" & "" '項目５事業内容番号
+                        major_sql1 = major_sql1 & ",J200205 = '" & sqlq(If(J200105.Trim <> "", Mid(J200105, 1, 2), "")) & "'" & "" '項目５事業種別番号１桁目
+                        major_sql1 = major_sql1 & ",J200305 = '" & sqlq(If(J200105.Trim <> "", Mid(J200105, 3, 2), "")) & "'" & "" '項目５事業種別番号２桁目
+                        major_sql1 = major_sql1 & ",J200405 = '" & sqlq(If(J200105.Trim <> "", Mid(J200105, 5, 2), "")) & "'" & "" '項目５事業内容番号
                         If Not (w_nendo.Trim = "" Or J200105.Trim = "") Then
                             major_sql1 = major_sql1 & ",J204005 = '" & sqlq(Refer("附表事業名", "中名称", "NENDO='" & 全角日付 & "' AND 区分=2 AND CD='" & sqlq(J200105.Trim) & "'")) & "'" '項目５事業名称
                         Else
@@ -161,9 +160,9 @@ Partial Public Class FPDCLASSjH30
                         major_sql1 = major_sql1 & ",J204405 = " & Val(JISYFDW2(28, i)) / 100000 & "" '項目５所要額
                         major_sql1 = major_sql1 & ",J204505 = " & Val(JISYFDW2(29, i)) & "" '項目５参加率
                         major_sql1 = major_sql1 & ",J200106 = '" & sqlq(JISYFDW2(30, i)) & "'" & "" '項目６事業番号
-                        major_sql1 = major_sql1 & ",J200206 = '" & sqlq(If(J200106.Trim <> "", J200106.Substring(0, 2), "")) & "'" & "" '項目６事業種別番号１桁目
-                        major_sql1 = major_sql1 & ",J200306 = '" & sqlq(If(J200106.Trim <> "", J200106.Substring(2, 2), "")) & "'" & "" '項目６事業種別番号２桁目
-                        major_sql1 = major_sql1 & ",J200406 = '" & sqlq(If(J200106.Trim <> "", J200106.Substring(4, 2), "")) & "'" & "" '項目６事業内容番号
+                        major_sql1 = major_sql1 & ",J200206 = '" & sqlq(If(J200106.Trim <> "", Mid(J200106, 1, 2), "")) & "'" & "" '項目６事業種別番号１桁目
+                        major_sql1 = major_sql1 & ",J200306 = '" & sqlq(If(J200106.Trim <> "", Mid(J200106, 3, 2), "")) & "'" & "" '項目６事業種別番号２桁目
+                        major_sql1 = major_sql1 & ",J200406 = '" & sqlq(If(J200106.Trim <> "", Mid(J200106, 5, 2), "")) & "'" & "" '項目６事業内容番号
                         If Not (w_nendo.Trim = "" Or J200106.Trim = "") Then
                             major_sql1 = major_sql1 & ",J204006 = '" & sqlq(Refer("附表事業名", "中名称", "NENDO='" & 全角日付 & "' AND 区分=2 AND CD='" & sqlq(J200106.Trim) & "'")) & "'" '項目６事業名称
                         Else
@@ -173,9 +172,9 @@ Partial Public Class FPDCLASSjH30
                         major_sql1 = major_sql1 & ",J204406 = " & Val(JISYFDW2(32, i)) / 100000 & "" '項目６所要額
                         major_sql1 = major_sql1 & ",J204506 = " & Val(JISYFDW2(33, i)) & "" '項目６参加率
                         major_sql1 = major_sql1 & ",J200107 = '" & sqlq(JISYFDW2(34, i)) & "'" & "" '項目７事業番号
-                        major_sql1 = major_sql1 & ",J200207 = '" & sqlq(If(J200107.Trim <> "", J200107.Substring(0, 2), "")) & "'" & "" '項目７事業種別番号１桁目
-                        major_sql1 = major_sql1 & ",J200307 = '" & sqlq(If(J200107.Trim <> "", J200107.Substring(2, 2), "")) & "'" & "" '項目７事業種別番号２桁目
-                        major_sql1 = major_sql1 & ",J200407 = '" & sqlq(If(J200107.Trim <> "", J200107.Substring(4, 2), "")) & "'" & "" '項目７事業内容番号
+                        major_sql1 = major_sql1 & ",J200207 = '" & sqlq(If(J200107.Trim <> "", Mid(J200107, 1, 2), "")) & "'" & "" '項目７事業種別番号１桁目
+                        major_sql1 = major_sql1 & ",J200307 = '" & sqlq(If(J200107.Trim <> "", Mid(J200107, 3, 2), "")) & "'" & "" '項目７事業種別番号２桁目
+                        major_sql1 = major_sql1 & ",J200407 = '" & sqlq(If(J200107.Trim <> "", Mid(J200107, 5, 2), "")) & "'" & "" '項目７事業内容番号
                         If Not (w_nendo.Trim = "" Or J200107.Trim = "") Then
                             major_sql1 = major_sql1 & ",J204007 = '" & sqlq(Refer("附表事業名", "中名称", "NENDO='" & 全角日付 & "' AND 区分=2 AND CD='" & sqlq(J200107.Trim) & "'")) & "'" '項目７事業名称
                         Else
@@ -285,9 +284,9 @@ Partial Public Class FPDCLASSjH30
                             major_sql1 = major_sql1 & "," & Val(JISYFDW2(8, i)) & "" '第１回実施月
                             major_sql1 = major_sql1 & "," & Val(JISYFDW2(9, i)) & "" '開催回数
                             major_sql1 = major_sql1 & ", '" & sqlq(JISYFDW2(10, i)) & "'" '項目１事業番号
-                            major_sql1 = major_sql1 & ",'" & sqlq(If(J200101.Trim <> "", J200101.Substring(0, 2), "")) & "'" '項目１事業種別番号１桁目
-                            major_sql1 = major_sql1 & ",'" & sqlq(If(J200101.Trim <> "", J200101.Substring(2, 2), "")) & "'" '項目１事業種別番号２桁目
-                            major_sql1 = major_sql1 & ",'" & sqlq(If(J200101.Trim <> "", J200101.Substring(4, 2), "")) & "'" '項目１事業内容番号
+                            major_sql1 = major_sql1 & ",'" & sqlq(If(J200101.Trim <> "", Mid(J200101, 1, 2), "")) & "'" '項目１事業種別番号１桁目
+                            major_sql1 = major_sql1 & ",'" & sqlq(If(J200101.Trim <> "", Mid(J200101, 3, 2), "")) & "'" '項目１事業種別番号２桁目
+                            major_sql1 = major_sql1 & ",'" & sqlq(If(J200101.Trim <> "", Mid(J200101, 5, 2), "")) & "'" '項目１事業内容番号
                             If Not (w_nendo.Trim = "" Or J200101.Trim = "") Then
                                 major_sql1 = major_sql1 & ", '" & sqlq(Refer("附表事業名", "中名称", "NENDO='" & 全角日付 & "' AND 区分=2 AND CD='" & sqlq(J200101.Trim) & "'")) & "'" '項目１事業名称
                             Else
@@ -297,9 +296,9 @@ Partial Public Class FPDCLASSjH30
                             major_sql1 = major_sql1 & "," & Val(JISYFDW2(12, i)) / 100000 & "" '項目１所要額
                             major_sql1 = major_sql1 & "," & Val(JISYFDW2(13, i)) & "" '項目１参加率
                             major_sql1 = major_sql1 & ", '" & sqlq(JISYFDW2(14, i)) & "'" '項目２事業番号
-                            major_sql1 = major_sql1 & ",'" & sqlq(If(J200102.Trim <> "", J200102.Substring(0, 2), "")) & "'" '項目２事業種別番号１桁目
-                            major_sql1 = major_sql1 & ",'" & sqlq(If(J200102.Trim <> "", J200102.Substring(2, 2), "")) & "'" '項目２事業種別番号２桁目
-                            major_sql1 = major_sql1 & ",'" & sqlq(If(J200102.Trim <> "", J200102.Substring(4, 2), "")) & "'" '項目２事業内容番号
+                            major_sql1 = major_sql1 & ",'" & sqlq(If(J200102.Trim <> "", Mid(J200102, 1, 2), "")) & "'" '項目２事業種別番号１桁目
+                            major_sql1 = major_sql1 & ",'" & sqlq(If(J200102.Trim <> "", Mid(J200102, 3, 2), "")) & "'" '項目２事業種別番号２桁目
+                            major_sql1 = major_sql1 & ",'" & sqlq(If(J200102.Trim <> "", Mid(J200102, 5, 2), "")) & "'" '項目２事業内容番号
                             If Not (w_nendo.Trim = "" Or J200102.Trim = "") Then
                                 major_sql1 = major_sql1 & ", '" & sqlq(Refer("附表事業名", "中名称", "NENDO='" & 全角日付 & "' AND 区分=2 AND CD='" & sqlq(J200102.Trim) & "'")) & "'" '項目２事業名称
                             Else
@@ -309,9 +308,9 @@ Partial Public Class FPDCLASSjH30
                             major_sql1 = major_sql1 & "," & Val(JISYFDW2(16, i)) / 100000 & "" '項目２所要額
                             major_sql1 = major_sql1 & "," & Val(JISYFDW2(17, i)) & "" '項目２参加率
                             major_sql1 = major_sql1 & ", '" & sqlq(JISYFDW2(18, i)) & "'" '項目３事業番号
-                            major_sql1 = major_sql1 & ",'" & sqlq(If(J200103.Trim <> "", J200103.Substring(0, 2), "")) & "'" '項目３事業種別番号１桁目
-                            major_sql1 = major_sql1 & ",'" & sqlq(If(J200103.Trim <> "", J200103.Substring(2, 2), "")) & "'" '項目３事業種別番号２桁目
-                            major_sql1 = major_sql1 & ",'" & sqlq(If(J200103.Trim <> "", J200103.Substring(4, 2), "")) & "'" '項目３事業内容番号
+                            major_sql1 = major_sql1 & ",'" & sqlq(If(J200103.Trim <> "", Mid(J200103, 1, 2), "")) & "'" '項目３事業種別番号１桁目
+                            major_sql1 = major_sql1 & ",'" & sqlq(If(J200103.Trim <> "", Mid(J200103, 3, 2), "")) & "'" '項目３事業種別番号２桁目
+                            major_sql1 = major_sql1 & ",'" & sqlq(If(J200103.Trim <> "", Mid(J200103, 5, 2), "")) & "'" '項目３事業内容番号
                             If Not (w_nendo.Trim = "" Or J200103.Trim = "") Then
                                 major_sql1 = major_sql1 & ", '" & sqlq(Refer("附表事業名", "中名称", "NENDO='" & 全角日付 & "' AND 区分=2 AND CD='" & sqlq(J200103.Trim) & "'")) & "'" '項目３事業名称
                             Else
@@ -321,9 +320,9 @@ Partial Public Class FPDCLASSjH30
                             major_sql1 = major_sql1 & "," & Val(JISYFDW2(20, i)) / 100000 & "" '項目３所要額
                             major_sql1 = major_sql1 & "," & Val(JISYFDW2(21, i)) & "" '項目３参加率
                             major_sql1 = major_sql1 & ", '" & sqlq(JISYFDW2(22, i)) & "'" '項目４事業番号
-                            major_sql1 = major_sql1 & ",'" & sqlq(If(J200104.Trim <> "", J200104.Substring(0, 2), "")) & "'" '項目４事業種別番号１桁目
-                            major_sql1 = major_sql1 & ",'" & sqlq(If(J200104.Trim <> "", J200104.Substring(2, 2), "")) & "'" '項目４事業種別番号２桁目
-                            major_sql1 = major_sql1 & ",'" & sqlq(If(J200104.Trim <> "", J200104.Substring(4, 2), "")) & "'" '項目４事業内容番号
+                            major_sql1 = major_sql1 & ",'" & sqlq(If(J200104.Trim <> "", Mid(J200104, 1, 2), "")) & "'" '項目４事業種別番号１桁目
+                            major_sql1 = major_sql1 & ",'" & sqlq(If(J200104.Trim <> "", Mid(J200104, 3, 2), "")) & "'" '項目４事業種別番号２桁目
+                            major_sql1 = major_sql1 & ",'" & sqlq(If(J200104.Trim <> "", Mid(J200104, 5, 2), "")) & "'" '項目４事業内容番号
                             If Not (w_nendo.Trim = "" Or J200104.Trim = "") Then
                                 major_sql1 = major_sql1 & ", '" & sqlq(Refer("附表事業名", "中名称", "NENDO='" & 全角日付 & "' AND 区分=2 AND CD='" & sqlq(J200104.Trim) & "'")) & "'" '項目４事業名称
                             Else
@@ -333,9 +332,9 @@ Partial Public Class FPDCLASSjH30
                             major_sql1 = major_sql1 & "," & Val(JISYFDW2(24, i)) / 100000 & "" '項目４所要額
                             major_sql1 = major_sql1 & "," & Val(JISYFDW2(25, i)) & "" '項目４参加率
                             major_sql1 = major_sql1 & ", '" & sqlq(JISYFDW2(26, i)) & "'" '項目５事業番号
-                            major_sql1 = major_sql1 & ",'" & sqlq(If(J200105.Trim <> "", J200105.Substring(0, 2), "")) & "'" '項目５事業種別番号１桁目
-                            major_sql1 = major_sql1 & ",'" & sqlq(If(J200105.Trim <> "", J200105.Substring(2, 2), "")) & "'" '項目５事業種別番号２桁目
-                            major_sql1 = major_sql1 & ",'" & sqlq(If(J200105.Trim <> "", J200105.Substring(4, 2), "")) & "'" '項目５事業内容番号
+                            major_sql1 = major_sql1 & ",'" & sqlq(If(J200105.Trim <> "", Mid(J200105, 1, 2), "")) & "'" '項目５事業種別番号１桁目
+                            major_sql1 = major_sql1 & ",'" & sqlq(If(J200105.Trim <> "", Mid(J200105, 3, 2), "")) & "'" '項目５事業種別番号２桁目
+                            major_sql1 = major_sql1 & ",'" & sqlq(If(J200105.Trim <> "", Mid(J200105, 5, 2), "")) & "'" '項目５事業内容番号
                             If Not (w_nendo.Trim = "" Or J200105.Trim = "") Then
                                 major_sql1 = major_sql1 & ", '" & sqlq(Refer("附表事業名", "中名称", "NENDO='" & 全角日付 & "' AND 区分=2 AND CD='" & sqlq(J200105.Trim) & "'")) & "'" '項目５事業名称
                             Else
@@ -345,9 +344,9 @@ Partial Public Class FPDCLASSjH30
                             major_sql1 = major_sql1 & "," & Val(JISYFDW2(28, i)) / 100000 & "" '項目５所要額
                             major_sql1 = major_sql1 & "," & Val(JISYFDW2(29, i)) & "" '項目５参加率
                             major_sql1 = major_sql1 & ", '" & sqlq(JISYFDW2(30, i)) & "'" '項目６事業番号
-                            major_sql1 = major_sql1 & ",'" & sqlq(If(J200106.Trim <> "", J200106.Substring(0, 2), "")) & "'" '項目６事業種別番号１桁目
-                            major_sql1 = major_sql1 & ",'" & sqlq(If(J200106.Trim <> "", J200106.Substring(2, 2), "")) & "'" '項目６事業種別番号２桁目
-                            major_sql1 = major_sql1 & ",'" & sqlq(If(J200106.Trim <> "", J200106.Substring(4, 2), "")) & "'" '項目６事業内容番号
+                            major_sql1 = major_sql1 & ",'" & sqlq(If(J200106.Trim <> "", Mid(J200106, 1, 2), "")) & "'" '項目６事業種別番号１桁目
+                            major_sql1 = major_sql1 & ",'" & sqlq(If(J200106.Trim <> "", Mid(J200106, 3, 2), "")) & "'" '項目６事業種別番号２桁目
+                            major_sql1 = major_sql1 & ",'" & sqlq(If(J200106.Trim <> "", Mid(J200106, 5, 2), "")) & "'" '項目６事業内容番号
                             If Not (w_nendo.Trim = "" Or J200106.Trim = "") Then
                                 major_sql1 = major_sql1 & ", '" & sqlq(Refer("附表事業名", "中名称", "NENDO='" & 全角日付 & "' AND 区分=2 AND CD='" & sqlq(J200106.Trim) & "'")) & "'" '項目６事業名称
                             Else
@@ -357,9 +356,9 @@ Partial Public Class FPDCLASSjH30
                             major_sql1 = major_sql1 & "," & Val(JISYFDW2(32, i)) / 100000 & "" '項目６所要額
                             major_sql1 = major_sql1 & "," & Val(JISYFDW2(33, i)) & "" '項目６参加率
                             major_sql1 = major_sql1 & ", '" & sqlq(JISYFDW2(34, i)) & "'" '項目７事業番号
-                            major_sql1 = major_sql1 & ",'" & sqlq(If(J200107.Trim <> "", J200107.Substring(0, 2), "")) & "'" '項目７事業種別番号１桁目
-                            major_sql1 = major_sql1 & ",'" & sqlq(If(J200107.Trim <> "", J200107.Substring(2, 2), "")) & "'" '項目７事業種別番号２桁目
-                            major_sql1 = major_sql1 & ",'" & sqlq(If(J200107.Trim <> "", J200107.Substring(4, 2), "")) & "'" '項目７事業内容番号
+                            major_sql1 = major_sql1 & ",'" & sqlq(If(J200107.Trim <> "", Mid(J200107, 1, 2), "")) & "'" '項目７事業種別番号１桁目
+                            major_sql1 = major_sql1 & ",'" & sqlq(If(J200107.Trim <> "", Mid(J200107, 3, 2), "")) & "'" '項目７事業種別番号２桁目
+                            major_sql1 = major_sql1 & ",'" & sqlq(If(J200107.Trim <> "", Mid(J200107, 5, 2), "")) & "'" '項目７事業内容番号
                             If Not (w_nendo.Trim = "" Or J200107.Trim = "") Then
                                 major_sql1 = major_sql1 & ", '" & sqlq(Refer("附表事業名", "中名称", "NENDO='" & 全角日付 & "' AND 区分=2 AND CD='" & sqlq(J200107.Trim) & "'")) & "'" '項目７事業名称
                             Else

@@ -96,12 +96,12 @@ Partial Public Class FPDCLASSjH30
                             SQL += ",J0001 = '" + Replace(If(T1DIV = 31, wKihonDATA(0), If(T1DIV = 32, wKihonDATA(9), If(T1DIV = 33, wKihonDATA(18), If(T1DIV = 34, wKihonDATA(27), If(T1DIV = 35, wKihonDATA(36),
                                         If(T1DIV = 36, wKihonDATA(45), If(T1DIV = 37, wKihonDATA(54), If(T1DIV = 38, w住民数(0), If(T1DIV = 39, w住民数(9), If(T1DIV = 40, w住民数(18),
                                         If(T1DIV = 41, w住民数(27), If(T1DIV = 42, w住民数(36), If(T1DIV = 43, w住民数(45), If(T1DIV = 44, w住民数(54), If(T1DIV = 45, w被保人員(0), " "))))))))))))))).Trim, "'", "''") + "'"
-                            ' A code that is not blank must be at least six characters long. A
-                            ' shorter one makes Substring throw, which ends the whole run through
-                            ' the Catch below. "010203" splits into "01", "02" and "03".
-                            SQL += ",J0002 = '" + Replace(If(T23JIG.Trim <> "", T23JIG.Substring(0, 2).Trim, ""), "'", "''") + "'" '    -----------------------項目定義［１・事業］
-                            SQL += ",J0003 = '" + Replace(If(T23JIG.Trim <> "", T23JIG.Substring(2, 2).Trim, ""), "'", "''") + "'" '    -----------------------項目定義［１・対象者］
-                            SQL += ",J0004 = '" + Replace(If(T23JIG.Trim <> "", T23JIG.Substring(4, 2).Trim, ""), "'", "''") + "'" '    -----------------------項目定義［１・対象者］
+                            ' A code that is not blank is split into two-character parts. A
+                            ' shorter one gives shorter or empty parts. "010203" splits into "01",
+                            ' "02" and "03".
+                            SQL += ",J0002 = '" + Replace(If(T23JIG.Trim <> "", Mid(T23JIG, 1, 2).Trim, ""), "'", "''") + "'" '    -----------------------項目定義［１・事業］
+                            SQL += ",J0003 = '" + Replace(If(T23JIG.Trim <> "", Mid(T23JIG, 3, 2).Trim, ""), "'", "''") + "'" '    -----------------------項目定義［１・対象者］
+                            SQL += ",J0004 = '" + Replace(If(T23JIG.Trim <> "", Mid(T23JIG, 5, 2).Trim, ""), "'", "''") + "'" '    -----------------------項目定義［１・対象者］
                             If XNENDO.Trim <> "" And T23JIG.Trim <> "" Then
                                 ' The business name is looked up by year and code with 区分=2.
                                 ' XNENDO is always eight digits here, so only a blank code selects
@@ -199,9 +199,9 @@ Partial Public Class FPDCLASSjH30
                                 SQL += ", '" + Replace(If(T1DIV = 31, wKihonDATA(0), If(T1DIV = 32, wKihonDATA(9), If(T1DIV = 33, wKihonDATA(18), If(T1DIV = 34, wKihonDATA(27), If(T1DIV = 35, wKihonDATA(36),
                                         If(T1DIV = 36, wKihonDATA(45), If(T1DIV = 37, wKihonDATA(54), If(T1DIV = 38, w住民数(0), If(T1DIV = 39, w住民数(9), If(T1DIV = 40, w住民数(18),
                                         If(T1DIV = 41, w住民数(27), If(T1DIV = 42, w住民数(36), If(T1DIV = 43, w住民数(45), If(T1DIV = 44, w住民数(54), If(T1DIV = 45, w被保人員(0), " "))))))))))))))).Trim, "'", "''") + "'"
-                                SQL += ",'" + Replace(If(T23JIG.Trim <> "", T23JIG.Substring(0, 2).Trim, ""), "'", "''") + "'" '    -----------------------項目定義［１・事業］
-                                SQL += ",'" + Replace(If(T23JIG.Trim <> "", T23JIG.Substring(2, 2).Trim, ""), "'", "''") + "'" '    -----------------------項目定義［１・対象者］
-                                SQL += ",'" + Replace(If(T23JIG.Trim <> "", T23JIG.Substring(4, 2).Trim, ""), "'", "''") + "'" '    -----------------------項目定義［１・対象者］
+                                SQL += ",'" + Replace(If(T23JIG.Trim <> "", Mid(T23JIG, 1, 2).Trim, ""), "'", "''") + "'" '    -----------------------項目定義［１・事業］
+                                SQL += ",'" + Replace(If(T23JIG.Trim <> "", Mid(T23JIG, 3, 2).Trim, ""), "'", "''") + "'" '    -----------------------項目定義［１・対象者］
+                                SQL += ",'" + Replace(If(T23JIG.Trim <> "", Mid(T23JIG, 5, 2).Trim, ""), "'", "''") + "'" '    -----------------------項目定義［１・対象者］
                                 If XNENDO.Trim <> "" And T23JIG.Trim <> "" Then
                                     SQL += ", '" + Replace(Refer("附表事業名", "中名称", "NENDO='" + wNENDO + "' AND 区分=2 AND CD='" + Replace(T23JIG.Trim, "'", "''") + "'"), "'", "''") + "'" '    -----------------------項目定義［１・事業名]
                                 Else
