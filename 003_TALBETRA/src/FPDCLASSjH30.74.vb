@@ -61,9 +61,8 @@ Partial Public Class FPDCLASSjH30
 
             For i As Integer = 0 To SAGYO_DATA.Length - 1
                 If SAGYO_DATA(i) = "" Then
-                    ' Unlike the counting pass, this stops at the first empty line. Slots reserved
-                    ' for "04" records after it stay Nothing.
-                    Exit For
+                    ' Empty lines are skipped, as in the counting pass.
+                    Continue For
                 End If
                 SAGYO_DATA_LINE = SAGYO_DATA(i)
                 If SAGYO_DATA_LINE.Substring(7, 2) = "04" Then
