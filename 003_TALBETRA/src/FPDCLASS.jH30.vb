@@ -220,8 +220,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY060317 " & ex.Message, ex)
         Finally
             ' With OUTCNT at -1 the loops never run and the file opened above is left empty, so it
-            ' is deleted. Otherwise JISCNT grows by OUTCNT, which is the last index, not the
-            ' number of records.
+            ' is deleted. Otherwise JISCNT grows by OUTCNT + 1, the number of records.
             If OUTCNT = -1 And
                 System.IO.File.Exists(gPATH) = True Then
                 System.IO.File.Delete(gPATH)

@@ -13,8 +13,8 @@ Partial Public Class FPDCLASSjH30
             End If
             Dim vntCsvData() As String = Nothing
             Dim strPrtCsr As String = ""
-            ' Code page 932 is Shift-JIS. The Substring offsets below count decoded characters,
-            ' not file bytes, so a double-byte character takes one position.
+            ' Code page 932 is Shift-JIS. The layout is in bytes; DJIY0701FAL pads the name field so
+            ' that the Substring positions below, which count characters, match it.
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932) 'Shift JIS
             Dim Ifile As New System.IO.StreamReader(gFILE, enc)
             Dim dataArray As String = Ifile.ReadToEnd()

@@ -16,8 +16,8 @@ Partial Public Class FPDCLASSjH30
 
             Dim xyz() As String = Nothing
             Dim pd1 As String = ""
-            ' Code page 932 is Shift_JIS; the Substring offsets below count decoded characters,
-            ' not bytes.
+            ' Code page 932 is Shift-JIS. The layout is in bytes; DJIY0701FAL pads the name field so
+            ' that the Substring positions below, which count characters, match it.
             Dim encoding As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
             Dim dr As New StreamReader(gFILE, encoding)
             Dim allData As String = dr.ReadToEnd()

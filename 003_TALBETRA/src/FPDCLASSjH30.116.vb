@@ -302,9 +302,8 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW2(3, eNDY + sTARTY) = cbuf.Substring(7, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(4, eNDY + sTARTY) = cbuf.Substring(9, 6).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(5, eNDY + sTARTY) = cbuf.Substring(15, 1).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
-                    ' Substring offsets count decoded characters, not Shift-JIS bytes, so one
-                    ' double-byte character before offset 100 shifts every later field by one
-                    ' position.
+                    ' DJIY0701FAL has padded the name field, so the offsets after it match the
+                    ' byte layout.
                     JISYFDW2(6, eNDY + sTARTY) = cbuf.Substring(16, 84).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     ' Offsets 100 to 111 are single characters kept as they are, so each matching
                     ' line must be at least 112 characters long or the read throws.

@@ -109,8 +109,6 @@ Partial Public Class FPDCLASSjH30
                                 strSQL += ",J0010 = '" & SqlText(Refer("附表事業名", "中名称", "NENDO='" & strnen & "' AND 区分=2 AND CD='" & SqlText(rcrd.Trim) & "'")) & "'"
                             Else
                                 ' A blank line code gives empty J0002 to J0004 and an empty J0010.
-                                ' Any non-blank code must be at least six characters long, or
-                                ' Substring throws.
                                 strSQL += ",J0010 = ''"
                             End If
                             '冊数
@@ -228,7 +226,7 @@ Partial Public Class FPDCLASSjH30
                 Next
             Next
         Catch ex As Exception
-            ' Any failure, including a short line code or a missing block, stops the whole run.
+            ' Any failure, including a missing block, stops the whole run.
             ' The error is rethrown with the method name and 区分 prefixed, and the original is kept
             ' as the inner exception. Rows written before the failure are not reverted here.
             Throw New Exception("DJIY070211F13(" & g区分 & ") " & ex.Message, ex)

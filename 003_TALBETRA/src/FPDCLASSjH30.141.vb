@@ -106,8 +106,8 @@ Partial Public Class FPDCLASSjH30
                             ' str附表 is the category's office code, the first value of its block.
                             ' J0001 stores it whole and trimmed, and J0002 to J0004 store
                             ' characters 1-2, 3-4 and 5-6, so "401234" gives "40", "12" and "34".
-                            ' A non-blank code shorter than 6 characters makes Substring throw,
-                            ' and only a blank code yields empty parts.
+                            ' A non-blank code shorter than 6 characters gives shorter or empty
+                            ' parts, and a blank code yields empty parts.
                             str附表 = _
                                 If(s施設名Cd = 19, str様式(0), _
                                 If(s施設名Cd = 20, str様式(9), _

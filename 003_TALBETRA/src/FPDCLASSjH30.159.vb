@@ -120,7 +120,7 @@ Partial Public Class FPDCLASSjH30
                 End If
 
             Next i2
-            ' iRECCNT stays -1 when the first line is empty, since reading stops there. JSLKO then
+            ' iRECCNT stays -1 only when no record was stored. JSLKO then
             ' keeps its default False.
             If iRECCNT >= 0 Then
                 JSLKO = True
@@ -292,8 +292,7 @@ Partial Public Class FPDCLASSjH30
 
             Next i2
 
-            ' False when the first line is empty, because reading stopped before any record was
-            ' stored.
+            ' False when no record was stored.
             If iRECCNT >= 0 Then
                 JSLKO = True
             End If

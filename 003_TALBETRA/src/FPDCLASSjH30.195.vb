@@ -695,7 +695,7 @@ Partial Public Class FPDCLASSjH30
             Next dBUNYA
 
         Catch ex As Exception
-            ' Any failure, including a short array or a short code, ends the whole run. The
+            ' Any failure, including a short array, ends the whole run. The
             ' message is prefixed with the function name and g区分, and the original is kept as the
             ' inner exception.
             Throw New Exception("DJIY070411F12(" & g区分 & ") " & ex.Message, ex)

@@ -318,7 +318,7 @@ Partial Public Class FPDCLASSjH30
 
 
         Catch ex As Exception
-            ' Any failure, including a short lookup array or a short code, is rethrown with the
+            ' Any failure, including a short lookup array, is rethrown with the
             ' method name prefixed and the original kept as InnerException. This method opens no
             ' transaction, so rows written before the failure remain.
             Throw New Exception("DJIY07045F11 " & ex.Message, ex)

@@ -81,10 +81,10 @@ Partial Public Class FPDCLASSjH30
                             ' Categories 26 and 27 use REC 06, 28 to 34 use REC 07, and 35 and 36
                             ' use REC 08. Only the branch for the current category is evaluated,
                             ' so 基本デ3 needs at least 63 elements, and 基本デ2 and 基本デ4 at least 18,
-                            ' only when their categories are reached. A non-blank code must have
-                            ' at least six characters and is split into two-character parts taken
-                            ' from the untrimmed value. For example, "010203" gives "01", "02" and
-                            ' "03", while a shorter code throws.
+                            ' only when their categories are reached. A non-blank code is split
+                            ' into two-character parts taken from the untrimmed value. For example,
+                            ' "010203" gives "01", "02" and "03", and a shorter code gives shorter
+                            ' or empty parts.
                             Dim wJ0001 As String = If(Div = 19, 基本デ1(0),
                                                     If(Div = 20, 基本デ1(9),
                                                      If(Div = 21, 基本デ1(18),

@@ -182,8 +182,7 @@ Partial Public Class FPDCLASSjH30
 
             Next
 
-            ' Returns True only if at least one row was filled. If the first line is empty, the
-            ' array has been grown but the result is False.
+            ' Returns True only if at least one row was filled.
             If f_now >= 0 Then
                 DJIY0801F03 = True
             End If

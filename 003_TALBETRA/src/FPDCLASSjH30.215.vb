@@ -49,7 +49,7 @@ Partial Public Class FPDCLASSjH30
                         ' Key layout is year, six zeros, prefecture, insurer code as imported,
                         ' then the two-digit category. For example, year 2030, prefecture 13,
                         ' insurer 101 and category 31 give 20300000001310131. The insurer code is
-                        ' used as raw text here, while the HCD column stores it reformatted.
+                        ' padded to three digits, as the HCD column stores it.
                         wNENDO = Date.Parse(w年度).ToString("yyyy") & "000000"
 
                         'CHKKEY

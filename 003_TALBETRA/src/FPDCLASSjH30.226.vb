@@ -46,8 +46,8 @@ Partial Public Class FPDCLASSjH30
 
                         Dim heTCD = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                         Dim heDiv = CStr(Divno)
-                        ' CHKKEY is the four-digit year, six zeros, the prefecture code, the raw
-                        ' insurer code from the record and the division as two digits. For
+                        ' CHKKEY is the four-digit year, six zeros, the prefecture code, the
+                        ' insurer code as three digits and the division as two digits. For
                         ' example, year 2018, prefecture "13", insurer "001" and division 46 give
                         ' "20180000001300146". The UPDATE finds the row by this key alone, so any
                         ' change here orphans existing rows.

@@ -51,10 +51,8 @@ Partial Public Class FPDCLASSjH30
                     'キーの作成'2015/07/09
                     Dim sKEY As String
                     ' The key is the four-digit year, six zeros, the prefecture number, the
-                    ' insurer code as read from the file, and "00". Example: 2027, "13", "123"
-                    ' gives "20270000001312300". The insurer code here is not zero-padded while
-                    ' HCD below is, so for codes shorter than three characters the key and HCD
-                    ' differ in form.
+                    ' insurer code as three digits, and "00". Example: 2027, "13", "123"
+                    ' gives "20270000001312300". The insurer code is zero-padded as HCD below is.
                     sKEY = System.DateTime.Parse(sNENDO).ToString("yyyy") _
                          & "000000" _
                          & ﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ _
@@ -269,8 +267,8 @@ Partial Public Class FPDCLASSjH30
             Dim sR As String = ""               '1行読込み
             Dim sEnc As System.Text.Encoding
             sEnc = System.Text.Encoding.GetEncoding(932)
-            ' The file is decoded with code page 932 before slicing, so every Substring offset
-            ' below counts decoded characters, not bytes.
+            ' Code page 932 is Shift-JIS. The layout is in bytes; DJIY0701FAL pads the name field so
+            ' that the Substring positions below, which count characters, match it.
             Dim sRW As New IO.StreamReader(gFILE, sEnc)
             Dim sCsv As String = sRW.ReadToEnd()
             Dim iCnt As Integer = 0

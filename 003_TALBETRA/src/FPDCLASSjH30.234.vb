@@ -98,8 +98,7 @@ Partial Public Class FPDCLASSjH30
                 End Select
             Next i10
 
-            ' LCOUNT stays -1 when the first line is empty, and the method then returns False even
-            ' though rows were reserved.
+            ' LCOUNT stays -1 only when no matching line was loaded.
             If LCOUNT >= 0 Then
                 ans = True
             End If
@@ -133,8 +132,8 @@ Partial Public Class FPDCLASSjH30
             Dim LCOUNT As Integer = -1
             SR1.Close()
 
-            ' Only CRLF separates records. A trailing CRLF gives the empty element that ends the
-            ' filling loop.
+            ' Only CRLF separates records. A trailing CRLF gives an empty element, which the
+            ' filling loop skips.
             READTEXT = Split(alltext, vbCrLf)
             Dim LL As Integer = 0
             For i10 As Integer = 0 To READTEXT.Length - 1
@@ -267,7 +266,7 @@ Partial Public Class FPDCLASSjH30
                 End Select
             Next i10
 
-            ' Returns False when the first line is empty, even if matching lines follow it.
+            ' Returns False only when no matching line was loaded.
             If LCOUNT >= 0 Then
                 ans = True
             End If
@@ -300,8 +299,8 @@ Partial Public Class FPDCLASSjH30
             Dim LCOUNT As Integer = -1
             SR1.Close()
 
-            ' Only CRLF separates records. A trailing CRLF gives the empty element that ends the
-            ' filling loop.
+            ' Only CRLF separates records. A trailing CRLF gives an empty element, which the
+            ' filling loop skips.
             READTEXT = Split(alltext, vbCrLf)
             Dim LL As Integer = 0
             For i10 As Integer = 0 To READTEXT.Length - 1

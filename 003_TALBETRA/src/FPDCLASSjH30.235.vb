@@ -79,7 +79,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW2(14, x + J) = w.Substring(178, 13).TrimEnd    ' その他の増加額（内訳3）
                 End If
             Next
-            ' If filling stops before reaching a match, x stays -1 and the initial False is
+            ' If no match is filled, x stays -1 and the initial False is
             ' returned.
             If x >= 0 Then Return True  'データが有ればTrue
 

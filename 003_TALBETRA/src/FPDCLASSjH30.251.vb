@@ -131,8 +131,8 @@ Partial Public Class FPDCLASSjH30
                                              If(wkDIV = 15, wkDATA(50),
                                              If(wkDIV = 16, wkDATA(60), " "))))))).Trim, "'", "''") & "'"
 
-                            ' A non-blank code must have at least six characters, or Substring
-                            ' throws and the whole load fails through the Catch. The code is split
+                            ' A non-blank code shorter than six characters gives shorter or empty
+                            ' pieces. The code is split
                             ' without trimming, so "010203" gives "01", "02" and "03", and a
                             ' leading space shifts every piece. The code field must not be
                             ' Nothing, because Trim is called on it.

@@ -150,8 +150,7 @@ Partial Public Class FPDCLASSjH30
                 JISYFDW2(78, jw + i2) = strWK.Substring(1010, 13).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
             Next
 
-            ' jw is -1 only if the first line is empty. In that case the result is False even
-            ' though the array was already enlarged for the later lines.
+            ' jw is -1 only if no line was stored. In that case the result is False.
             If jw >= 0 Then
                 DJIYB02 = True
             End If

@@ -124,7 +124,7 @@ Partial Public Class FPDCLASSjH30
                 cSW.Close()
             End If
             ' This runs even when an exception is thrown. With no rows the empty file is deleted.
-            ' Otherwise JISCNT grows by OUTCNT, which is -1 if the file is already gone.
+            ' Otherwise JISCNT grows by OUTCNT + 1, the number of rows.
             If OUTCNT = -1 And File.Exists(gPATH) = True Then
                 File.Delete(gPATH)
             Else

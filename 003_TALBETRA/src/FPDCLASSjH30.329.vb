@@ -100,7 +100,7 @@ Partial Public Class FPDCLASSjH30
                     ' Unit-price slots are padded with spaces to 10 as measured by LenB, and
                     ' longer values pass unchanged. The year slot keeps two digits of NENDO, so
                     ' 2018-04-01 gives "18". The type-code lookup is given the insurer number
-                    ' only, not the prefecture, and becomes one digit through Val.
+                    ' and the prefecture, and becomes one digit through Val.
                     ReDim Preserve JISYFDW(200, OUTCNT)
                     '年度
                     JISYFDW(0, OUTCNT) = Date.Parse(dr("tb1_NENDO")).ToString("yy")

@@ -122,7 +122,7 @@ Partial Public Class FPDCLASSjH30
                     ' Read from the clock for every row, as six digits.
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd") 'ファイル作成年月日
 
-                    ' Looks up DIV by this row's HCD. Val turns an empty or non-numeric result
+                    ' Looks up DIV by this row's HCD and TCD. Val turns an empty or non-numeric result
                     ' into 0, and "0" prints at least one digit.
                     JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & DJOY060053_rs("tb1_HCD") & " and TCD=" & DJOY060053_rs("tb1_TCD"))).ToString("0") 'データ識別　2014/11/14変更
 

@@ -82,7 +82,7 @@ Partial Public Class FPDCLASSjH30
                     ' This field is stamped with today's date, so the same data produces different
                     ' rows on different days.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    ' The division is looked up per row from the insurer master by HCD. Val turns
+                    ' The division is looked up per row from the insurer master by HCD and TCD. Val turns
                     ' a non-numeric result into 0. The "0" format gives one digit for 0 to 9 and
                     ' more for larger values.
                     JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & com1_READER.Item("tb1_HCD") & " and TCD=" & com1_READER.Item("tb1_TCD"))).ToString("0")

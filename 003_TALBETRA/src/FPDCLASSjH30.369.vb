@@ -112,7 +112,7 @@ Partial Public Class FPDCLASSjH30
                         If IsDBNull(RS1("t1_J2191")) = False Then wsLEC(0) = RS1("t1_J2191")
                     End If
 
-                    ' wsJ2191 stays Nothing when JISY07012 has no matching row or the column is
+                    ' wsJ2191 stays "0" when JISY07012 has no matching row or the column is
                     ' NULL.
                     Dim wsJ2191 As String = wsLEC(0)
 

@@ -16,8 +16,8 @@ Partial Public Class FPDCLASSjH30
 
             Dim sLINES() As String = Nothing
             Dim sLINE As String = ""
-            ' Code page 932 is Shift-JIS. The Substring offsets below count decoded characters,
-            ' not file bytes, so a double-byte character takes one position.
+            ' Code page 932 is Shift-JIS. The layout is in bytes; DJIY0701FAL pads the name field so
+            ' that the Substring positions below, which count characters, match it.
             Dim sENCODE As Encoding = Encoding.GetEncoding(932)
             Dim sSR As StreamReader = New StreamReader(gFILE, sENCODE)
             Dim sALL As String = sSR.ReadToEnd()

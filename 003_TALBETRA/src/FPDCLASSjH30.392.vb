@@ -232,8 +232,8 @@ Partial Public Class FPDCLASSjH30     '２０２１．０１　チェック
 
                     JISYFDW(94, OUTCNT) = If(reader.Item("tb1_J204807") >= 0, "0" & Math.Abs(Decimal.Parse(reader.Item("tb1_J204807"))).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(reader.Item("tb1_J204807"))).ToString("000000000000")) '療養給付費交付金返還金’
 
-                    ' The A-1 amount from JISY07032 uses the signed layout of field 77. It parses
-                    ' the Nothing left in o(0) when no value was found.
+                    ' The A-1 amount from JISY07032 uses the signed layout of field 77. It is zero
+                    ' when no value was found.
                     JISYFDW(95, OUTCNT) = If(wA1tmp >= 0, "0" & Math.Abs(Decimal.Parse(wA1tmp)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(wA1tmp)).ToString("000000000000"))
 
                     '取込みＣＳＶ    収支報告書  '2015/10/26

@@ -33,8 +33,8 @@ Partial Public Class FPDCLASSjH30
             fileIN = Nothing
             Dim wTxtKMK As String = ""
 
-            ' Offsets below count decoded characters, not bytes, so a full-width character takes
-            ' one position even though it takes two bytes in the file.
+            ' Code page 932 is Shift-JIS. The layout is in bytes; DJIY0701FAL pads the name field so
+            ' that the Substring positions below, which count characters, match it.
             Dim enc As Encoding = Encoding.GetEncoding(932) ' shift-jis
             ' バッファを指定してStreamReaderを開く
             Dim sr As New StreamReader(gFILE, enc)

@@ -128,7 +128,7 @@ Partial Public Class FPDCLASSjH30
                     JSQL2 = ""
                     ' The 15-way self-join returns a row only when all DIV 01 to 15 rows exist for
                     ' the same NENDO, TCD, HCD and KBN. If any one is missing, every slot of i6
-                    ' stays Nothing.
+                    ' stays "0".
                     JSQL2 = JSQL2 & "SELECT " _
                                   & "t1.J0161 As t1_J0161,t2.J0161 As t2_J0161,t3.J0161 As t3_J0161,t4.J0161 As t4_J0161,t5.J0161 As t5_J0161,t6.J0161 As t6_J0161,t7.J0161 As t7_J0161,t8.J0161 As t8_J0161,t9.J0161 As t9_J0161,t10.J0161 As t10_J0161,t11.J0161 As t11_J0161,t12.J0161 As t12_J0161,t13.J0161 As t13_J0161,t14.J0161 As t14_J0161,t15.J0161 As t15_J0161"
 
@@ -343,8 +343,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(84, OUTCNT) = If(Jcmd("tb1_J0018") >= 0, "0" & Abs(Decimal.Parse(Jcmd("tb1_J0018"))).ToString("000000000000"), "-" & Abs(Decimal.Parse(Jcmd("tb1_J0018"))).ToString("000000000000"))
                     JISYFDW(85, OUTCNT) = If(Jcmd("tb1_J0019") >= 0, "0" & Abs(Decimal.Parse(Jcmd("tb1_J0019"))).ToString("000000000000"), "-" & Abs(Decimal.Parse(Jcmd("tb1_J0019"))).ToString("000000000000"))
 
-                    ' Decimal.Parse throws on Nothing, so a NULL or missing J0161 here aborts the
-                    ' whole run. It does not write zero.
+                    ' A NULL or missing J0161 keeps its start value "0" and is written as zero.
                     JISYFDW(86, OUTCNT) = If(wJ0161_総数 >= 0, "0" & Abs(Decimal.Parse(wJ0161_総数)).ToString("000000000000"), "-" & Abs(Decimal.Parse(wJ0161_総数)).ToString("000000000000"))
                     JISYFDW(87, OUTCNT) = If(wJ0161_65以下 >= 0, "0" & Abs(Decimal.Parse(wJ0161_65以下)).ToString("000000000000"), "-" & Abs(Decimal.Parse(wJ0161_65以下)).ToString("000000000000"))
                     JISYFDW(88, OUTCNT) = If(wJ0161_70以下 >= 0, "0" & Abs(Decimal.Parse(wJ0161_70以下)).ToString("000000000000"), "-" & Abs(Decimal.Parse(wJ0161_70以下)).ToString("000000000000"))
@@ -362,7 +361,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(100, OUTCNT) = If(wJ0161_9以下 >= 0, "0" & Abs(Decimal.Parse(wJ0161_9以下)).ToString("000000000000"), "-" & Abs(Decimal.Parse(wJ0161_9以下)).ToString("000000000000"))
 
                     ' Columns 101 to 109 take J1311 then J1501 to J1509 without J1507, matching
-                    ' the i7 order. Formatting and the Nothing rule are the same as for columns 86
+                    ' the i7 order. Formatting and the "0" start value are the same as for columns 86
                     ' to 100.
                     JISYFDW(101, OUTCNT) = If(wJ1311 >= 0, "0" & Abs(Decimal.Parse(wJ1311)).ToString("000000000000"), "-" & Abs(Decimal.Parse(wJ1311)).ToString("000000000000"))
                     JISYFDW(102, OUTCNT) = If(wJ1501 >= 0, "0" & Abs(Decimal.Parse(wJ1501)).ToString("000000000000"), "-" & Abs(Decimal.Parse(wJ1501)).ToString("000000000000"))

@@ -181,9 +181,8 @@ Partial Public Class FPDCLASSjH30
                     ''データセル
                     Dim cellDataZENKEN1K0001 As String = w_Data(0)
                     ' The ZENKEN number follows the t alias. ZENKENn takes w_Data((n - 1) * 10 +
-                    ' k), so ZENKEN2K0011 is slot 11 and ZENKEN6K0019 is slot 59. A slot still
-                    ' Nothing reaches Decimal.Parse below, which throws on Nothing, and the Catch
-                    ' turns that into a failure of the whole call.
+                    ' k), so ZENKEN2K0011 is slot 11 and ZENKEN6K0019 is slot 59. An amount slot
+                    ' not filled keeps "0" and is written as zero.
                     Dim cellDataZENKEN2K0001 As String = w_Data(10)
                     Dim cellDataZENKEN3K0001 As String = w_Data(20)
                     Dim cellDataZENKEN4K0001 As String = w_Data(30)

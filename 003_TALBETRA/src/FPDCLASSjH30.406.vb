@@ -309,9 +309,7 @@ Partial Public Class FPDCLASSjH30
                     ' to 6. The eight amounts start at 77 for the summary and then run in blocks
                     ' of 8 per period. For example, period 3 J0013 lands at 77 + 8 * 3 + 2 = 103.
                     JISYFDW(48, OUTCNT) = If(LenB(s4) < 10, s4 & New String(" "c, 10 - LenB(s4)), s4)
-                    ' CDbl treats Nothing as 0, but Decimal.Parse needs a non-Nothing numeric
-                    ' string. So every s variable must hold a number here, or this line throws and
-                    ' the Catch wraps it.
+                    ' Every s variable here holds a number, "0" when its slot was not filled.
                     JISYFDW(85, OUTCNT) = If(CDbl(s7) >= 0, "0" & (Abs(Decimal.Parse(s7))).ToString("000000000000"), "-" & (Abs(Decimal.Parse(s7))).ToString("000000000000"))
                     JISYFDW(86, OUTCNT) = If(CDbl(s10) >= 0, "0" & (Abs(Decimal.Parse(s10))).ToString("000000000000"), "-" & (Abs(Decimal.Parse(s10))).ToString("000000000000"))
                     JISYFDW(87, OUTCNT) = If(CDbl(s13) >= 0, "0" & (Abs(Decimal.Parse(s13))).ToString("000000000000"), "-" & (Abs(Decimal.Parse(s13))).ToString("000000000000"))

@@ -361,7 +361,7 @@ Partial Public Class FPDCLASSjH30
                     ' the field gets wider. The format also rounds away any fraction. J0017 is
                     ' multiplied by 100000 first, so 1.5 is written as "0000000150000". The tb1
                     ' values are not checked for DBNull here, unlike t1 to t6. A slot that holds
-                    ' Nothing or non-numeric text makes its numeric line throw.
+                    ' non-numeric text makes its numeric line throw.
                     JISYFDW(47, OUTCNT) = If(LenB(readDr("tb1_J0001")) < 10, readDr("tb1_J0001") & New String(" ", 10 - LenB(readDr("tb1_J0001"))), readDr("tb1_J0001")) 'データ（対象集団コード（8桁）+チェックデジット（2桁））
 
                     'データ(１号（市町村国保）：特定健診対象者数（男性）)

@@ -467,7 +467,7 @@ Partial Public Class FPDCLASSjH30
                     ' 2 are formatted to at least 2 and 3 digits. Val returns 0 for text with no
                     ' leading number, and a wider number is not cut. Field 4 is the run date, so
                     ' the same data produces different records on different days. Field 5 is
-                    ' looked up by HCD alone; TCD is not part of that condition. Field 6 is 84
+                    ' looked up by HCD and TCD. Field 6 is 84
                     ' spaces.
                     JISYFDW(03, OUTCNT) = "01"
                     '計算日

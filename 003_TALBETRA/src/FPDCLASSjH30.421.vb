@@ -159,7 +159,7 @@ Partial Public Class FPDCLASSjH30
                             "JISY08KF711 As t5," &
                             "JISY08KF711 As t6"
                     ' The joins are inner joins. If any of the six divisions has no row for the
-                    ' key, nothing comes back and every CMA slot stays Nothing.
+                    ' key, nothing comes back and every CMA slot keeps its start value.
                     strSQl1 = strSQl1 & " WHERE t1.NENDO = t2.NENDO AND t1.TCD   = t2.TCD AND t1.HCD   = t2.HCD AND t1.KBN = t2.KBN AND t1.NENDO = t3.NENDO AND t1.TCD   = t3.TCD AND t1.HCD   = t3.HCD AND t1.KBN = t3.KBN AND t1.NENDO = t4.NENDO AND t1.TCD   = t4.TCD AND t1.HCD   = t4.HCD AND t1.KBN = t4.KBN AND t1.NENDO = t5.NENDO AND t1.TCD   = t5.TCD AND t1.HCD   = t5.HCD AND t1.KBN = t5.KBN AND t1.NENDO = t6.NENDO AND t1.TCD   = t6.TCD AND t1.HCD   = t6.HCD AND t1.KBN = t6.KBN AND " &
                        " t1.NENDO='" & dat0.ToString("yyyy/MM/dd") & "'" &
                             " AND t1.TCD=" & dr1("tb1_TCD") &
@@ -186,7 +186,7 @@ Partial Public Class FPDCLASSjH30
                         ' Only the first row is used; any further rows for the same key are
                         ' ignored.
                         dr2.Read()
-                        ' A NULL column leaves its slot as Nothing, not zero.
+                        ' A NULL column leaves its slot at its start value: "0" for the amounts.
                         If Not IsDBNull(dr2("t1_J0001")) Then CMA(0) = dr2("t1_J0001")
                         If Not IsDBNull(dr2("t1_J0011")) Then CMA(1) = dr2("t1_J0011")
                         If Not IsDBNull(dr2("t1_J0012")) Then CMA(2) = dr2("t1_J0012")

@@ -372,9 +372,8 @@ Partial Public Class FPDCLASSjH30
                     End If
 
                     ' j0161_01..j0161_15 fill fields 86–100 in order, so field = 70 + DIV: DIV
-                    ' 16 goes to 86 and DIV 30 to 100. An element left Nothing makes
-                    ' Decimal.Parse throw, and one absent breakdown value then ends the whole
-                    ' run through the Catch.
+                    ' 16 goes to 86 and DIV 30 to 100. An absent breakdown value is written as
+                    ' zero.
                     Dim j0161_01 As String = j0161(0)
                     Dim j0161_02 As String = j0161(1)
                     Dim j0161_03 As String = j0161(2)

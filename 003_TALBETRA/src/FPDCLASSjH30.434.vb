@@ -144,7 +144,7 @@ Partial Public Class FPDCLASSjH30
                     ' Six self-joins of JISY08F121 on the same NENDO, TCD and HCD as the main row,
                     ' one alias per DIV. These are inner joins, so if any one of the six DIV rows
                     ' is missing for that year and insurer, the query returns no row at all and
-                    ' every aryJ element stays Nothing.
+                    ' every aryJ element keeps its start value ("0" for the amounts).
                     WW_Sql2 = WW_Sql2 & " WHERE t1.NENDO = t2.NENDO AND t1.TCD   = t2.TCD AND t1.HCD   = t2.HCD " &
                                         "AND t1.NENDO = t3.NENDO AND t1.TCD   = t3.TCD AND t1.HCD   = t3.HCD " &
                                         "AND t1.NENDO = t4.NENDO AND t1.TCD   = t4.TCD AND t1.HCD   = t4.HCD " &
@@ -169,7 +169,7 @@ Partial Public Class FPDCLASSjH30
                         ' Only the first row is read; any further rows with the same keys and DIVs
                         ' are ignored.
                         WW_DR2.Read()
-                        ' A NULL column leaves its element Nothing rather than an empty string.
+                        ' A NULL column leaves its element at its start value, not an empty string.
                         If IsDBNull(WW_DR2.Item("t1_J0001")) = False Then
                             aryJ(0) = CType(WW_DR2.Item("t1_J0001"), String)
                         End If
@@ -466,10 +466,8 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(48, OUTCNT) = If(modString.LenB(st1) < 10,
                                 st1 & New String(" "c, 10 - (modString.LenB(st1))), st1)
 
-                    ' An element left Nothing, from a missing joined row or a NULL column, reaches
-                    ' Decimal.Parse here. Decimal.Parse throws on Nothing, and the Catch below
-                    ' then ends the whole run. Every joined set therefore needs a row with all
-                    ' nine columns filled.
+                    ' An amount from a missing joined row or a NULL column is still "0" here and
+                    ' is written as zero.
                     JISYFDW(85, OUTCNT) = If(CType(st7, Double) >= 0, "0" & System.Math.Abs(Decimal.Parse(st7)).ToString("000000000000"),
                                                                  "-" & System.Math.Abs(Decimal.Parse(st7)).ToString("000000000000"))
 

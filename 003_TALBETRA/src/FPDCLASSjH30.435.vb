@@ -182,7 +182,7 @@ Partial Public Class FPDCLASSjH30
                     ' Only the first joined row is read, and any further rows for the same key are
                     ' ignored. With no row, every jho slot keeps its default Nothing.
                     If oReader2.HasRows = True AndAlso oReader2.Read() Then
-                        ' A NULL column leaves its slot Nothing instead of storing DBNull.
+                        ' A NULL column leaves its slot at its start value instead of storing DBNull.
                         If IsDBNull(oReader2.Item("t1_J0001")) = False Then
                             jho(0) = oReader2.Item("t1_J0001")
                         End If

@@ -118,7 +118,7 @@ Partial Public Class FPDCLASSjH30
 
                         ' Slot index is (DIV - 2) * 10 plus the column position: J0001 goes to +0
                         ' and J0011 to J0019 go to +1 to +9. For example, t4_J0013 (DIV 5) lands
-                        ' in 30 + 3 = 33. A DBNull column leaves its slot as Nothing.
+                        ' in 30 + 3 = 33. A DBNull column leaves its slot at its start value.
                         If IsDBNull(objReader_K2.Item("t1_J0001")) = False Then recdata_kenb(0) = objReader_K2.Item("t1_J0001")
                         If IsDBNull(objReader_K2.Item("t1_J0011")) = False Then recdata_kenb(1) = objReader_K2.Item("t1_J0011")
                         If IsDBNull(objReader_K2.Item("t1_J0012")) = False Then recdata_kenb(2) = objReader_K2.Item("t1_J0012")
@@ -324,9 +324,8 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(48, OUTCNT) = If(LenB(lngJ1) < 10, lngJ1 & New String(" ", 10 - LenB(lngJ1)), lngJ1)
 
                     ' Blocks 86 to 139 hold DIV 2 to 7 in groups of nine. Field = 77 + 9 * (DIV -
-                    ' 1) + (k - 1) for J001k, so DIV 4 with J0011 gives 104. A Nothing string
-                    ' here, from a missing DIV row, makes the conversion throw, and the whole call
-                    ' fails through the Catch.
+                    ' 1) + (k - 1) for J001k, so DIV 4 with J0011 gives 104. An amount from a
+                    ' missing DIV row is still "0" here and is written as zero.
                     JISYFDW(86, OUTCNT) = If(CDbl(lngJ11) >= 0, "0" & Math.Abs(Decimal.Parse(lngJ11)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(lngJ11)).ToString("000000000000")) '2-2-1
                     JISYFDW(87, OUTCNT) = If(CDbl(lngJ21) >= 0, "0" & Math.Abs(Decimal.Parse(lngJ21)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(lngJ21)).ToString("000000000000")) '2-2-2
                     JISYFDW(88, OUTCNT) = If(CDbl(lngJ31) >= 0, "0" & Math.Abs(Decimal.Parse(lngJ31)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(lngJ31)).ToString("000000000000")) '2-2-3

@@ -83,7 +83,7 @@ Partial Public Class FPDCLASSjH30
                     strSQL = ""
                     ' Joins fifteen copies of the same table, one per DIV 01 to 15, all for this
                     ' record's year, prefecture and insurer. If any one DIV row is absent, the
-                    ' join returns no rows and every J0161 value stays Nothing.
+                    ' join returns no rows and every J0161 value stays "0".
                     strSQL = strSQL & "SELECT t1.J0161 As t1_J0161,t2.J0161 As t2_J0161,t3.J0161 As t3_J0161,t4.J0161 As t4_J0161,t5.J0161 As t5_J0161,t6.J0161 As t6_J0161,t7.J0161 As t7_J0161,t8.J0161 As t8_J0161,t9.J0161 As t9_J0161,t10.J0161 As t10_J0161,t11.J0161 As t11_J0161,t12.J0161 As t12_J0161,t13.J0161 As t13_J0161,t14.J0161 As t14_J0161,t15.J0161 As t15_J0161"
                     strSQL = strSQL & " FROM JISY08F121Z As t1,JISY08F121Z As t2,JISY08F121Z As t3,JISY08F121Z As t4,JISY08F121Z As t5,JISY08F121Z As t6,JISY08F121Z As t7,JISY08F121Z As t8,JISY08F121Z As t9,JISY08F121Z As t10,JISY08F121Z As t11,JISY08F121Z As t12,JISY08F121Z As t13,JISY08F121Z As t14,JISY08F121Z As t15"
                     ' TCD and HCD are taken from the outer row and written into the text as bare
@@ -160,8 +160,8 @@ Partial Public Class FPDCLASSjH30
                         If IsDBNull(objCmd2("t1_J1509")) = False Then t0003_KETUGOU_NYUINGAI(8) = CType(objCmd2("t1_J1509"), String)
                     End If
 
-                    ' An element is left Nothing when its column was null or no row came back.
-                    ' Decimal.Parse below then throws, and the whole call fails through the Catch.
+                    ' An element keeps its start value "0" when its column was null or no row came
+                    ' back, and is written as zero.
                     Dim Switch_01 As String = t0002_J0161(0)
                     Dim Switch_02 As String = t0002_J0161(1)
                     Dim Switch_03 As String = t0002_J0161(2)

@@ -214,8 +214,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(85, OUTCNT) = If(drXX("tb1_J0019") >= 0, "0", "-") & Math.Abs(Decimal.Parse(drXX("tb1_J0019"))).ToString("000000000000")
 
                     ' If the detail row was missing or a column was null, the z or a value is
-                    ' Nothing and Decimal.Parse throws. The Catch then wraps it, and the whole
-                    ' export stops at that summary row.
+                    ' still "0" and is written as zero.
                     JISYFDW(86, OUTCNT) = If(z01 >= 0, "0", "-") & Math.Abs(Decimal.Parse(z01)).ToString("000000000000")
                     JISYFDW(87, OUTCNT) = If(z02 >= 0, "0", "-") & Math.Abs(Decimal.Parse(z02)).ToString("000000000000")
                     JISYFDW(88, OUTCNT) = If(z03 >= 0, "0", "-") & Math.Abs(Decimal.Parse(z03)).ToString("000000000000")

@@ -285,7 +285,8 @@ Partial Public Class FPDCLASSjH30
 
                     ' The six-way join is an inner join, so if any one sub-section row for this
                     ' year, prefecture and insurer is absent, no row comes back and every slot
-                    ' stays Nothing. A NULL column leaves only its own slot Nothing.
+                    ' keeps its start value ("0" for the amounts). A NULL column leaves only its own
+                    ' slot at its start value.
                     If r1.HasRows Then
                         ' Only the first joined row is read; any further matches for the same key
                         ' are ignored.
@@ -578,9 +579,8 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(83, OUTCNT) = If(r("tb1_J0018") >= 0, "0" & Math.Abs(Decimal.Parse(r("tb1_J0018"))).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(r("tb1_J0018"))).ToString("000000000000"))
                     JISYFDW(84, OUTCNT) = If(r("tb1_J0019") >= 0, "0" & Math.Abs(Decimal.Parse(r("tb1_J0019"))).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(r("tb1_J0019"))).ToString("000000000000"))
 
-                    ' From here the slots are converted with no Nothing check. Decimal.Parse
-                    ' throws ArgumentNullException on Nothing, and the Catch rethrows it, ending
-                    ' the whole run. Every sub-section row and column must therefore be present.
+                    ' From here the slots are converted with no Nothing check. A missing
+                    ' sub-section row or column leaves its amount at "0", written as zero.
                     ' Sub-section n (1 to 6) writes its J0001 to field 47 + n and its eight
                     ' numbers to fields 85 + 8 × (n − 1) onward. Section 3, for example, uses
                     ' field 50 and fields 101 to 108.

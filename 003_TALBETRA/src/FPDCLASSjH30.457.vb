@@ -490,8 +490,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(48, OUTCNT) = If(LenB(in_J0014_01) < 10, in_J0014_01 & New String(Chr(&H20), 10 - LenB(in_J0014_01)), in_J0014_01)
 
                     ' If the six-table query returned no row or this column was null, the string
-                    ' here is Nothing. Decimal.Parse throws on Nothing, so the Catch below
-                    ' rethrows and the whole call fails.
+                    ' here is still "0" and is written as zero.
                     JISYFDW(86, OUTCNT) = If(CDbl(in_J0015_01) >= 0, "0" & Math.Abs(Decimal.Parse(in_J0015_01)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(in_J0015_01)).ToString("000000000000"))
                     JISYFDW(87, OUTCNT) = If(CDbl(in_J0016_01) >= 0, "0" & Math.Abs(Decimal.Parse(in_J0016_01)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(in_J0016_01)).ToString("000000000000"))
                     JISYFDW(88, OUTCNT) = If(CDbl(in_J0017_01) >= 0, "0" & Math.Abs(Decimal.Parse(in_J0017_01)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(in_J0017_01)).ToString("000000000000"))

@@ -149,9 +149,8 @@ Partial Public Class FPDCLASSjH30
                             JFh(8) = rsft("t1_J2509")
                         End If
                     End If
-                    ' An entry stays Nothing when there is no benefit row or the column is null.
-                    ' Decimal.Parse below throws on Nothing, and the Catch turns that into a
-                    ' failure of the whole call.
+                    ' An entry stays "0" when there is no benefit row or the column is null, and is
+                    ' written as zero.
                     Dim JF1 As String = JFh(1)
                     Dim JF2 As String = JFh(2)
                     Dim JF3 As String = JFh(3)

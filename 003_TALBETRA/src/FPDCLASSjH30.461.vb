@@ -135,8 +135,6 @@ Partial Public Class FPDCLASSjH30
                     修正額 = tmp(3)
                     特定健診等 = tmp(4)
                     特定保健指導 = tmp(5)
-                    ' An amount still Nothing here reaches Decimal.Parse below, which throws
-                    ' for Nothing, so the whole call fails with the wrapped exception.
                     Dim コロナ流行初期特例交付金分 As String = tmp(6)
 
                     OUTCNT += 1

@@ -116,10 +116,8 @@ Partial Public Class FPDCLASSjH30
 
                     ' Only the first joined row is read. Because the six-way join is an inner
                     ' join, a year, prefecture and insurer that lacks any one of DIV 9 to 14
-                    ' returns no row. In that case every wtblval slot stays Nothing. A NULL column
-                    ' also leaves its slot Nothing. The amount conversions below pass these values
-                    ' to Decimal.Parse, which throws on Nothing, so the whole call fails through
-                    ' the Catch.
+                    ' returns no row. In that case every amount slot of wtblval stays "0". A NULL
+                    ' column also leaves its slot at "0", so the amount is written as zero.
                     If rs2.HasRows = True AndAlso rs2.Read() Then
                         If IsDBNull(rs2("t1_J0001")) = False Then wtblval(0) = rs2("t1_J0001")
                         If IsDBNull(rs2("t1_J0011")) = False Then wtblval(1) = rs2("t1_J0011")

@@ -111,8 +111,8 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW2(3, SEQESREK + sRow) = strRec.Substring(7, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") '情報区分
                     JISYFDW2(4, SEQESREK + sRow) = strRec.Substring(9, 6).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") '検査・手術枝番
                     JISYFDW2(5, SEQESREK + sRow) = strRec.Substring(15, 1).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") '行為数量レコード数
-                    ' Offsets and widths count decoded characters, not file bytes, so a
-                    ' double-byte Shift-JIS character in this 84-wide name counts as one.
+                    ' DJIY0701FAL has padded this 84-byte name to 84 characters, so the offsets
+                    ' after it match the byte layout.
                     JISYFDW2(6, SEQESREK + sRow) = strRec.Substring(16, 84).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") '行為名称
                     JISYFDW2(8, SEQESREK + sRow) = strRec.Substring(100, 13).TrimEnd() 'No.39 変更
                     JISYFDW2(9, SEQESREK + sRow) = strRec.Substring(113, 13).TrimEnd() '数量

@@ -195,9 +195,8 @@ Partial Public Class FPDCLASSjH30
                                                                             "-" & Math.Abs(Decimal.Parse(objReader("tb1_J0018"))).ToString("000000000000"))
                     JISYFDW(85, OUTCNT) = If(objReader("tb1_J0019") >= 0, "0" & Math.Abs(Decimal.Parse(objReader("tb1_J0019"))).ToString("000000000000"),
                                                                             "-" & Math.Abs(Decimal.Parse(objReader("tb1_J0019"))).ToString("000000000000"))
-                    ' A myArray slot stays Nothing when there is no summary row or the column is
-                    ' NULL. Decimal.Parse then throws, and the whole call fails through the Catch
-                    ' below.
+                    ' A myArray slot stays "0" when there is no summary row or the column is
+                    ' NULL, and is written as zero.
                     JISYFDW(86, OUTCNT) = If(w金額37777 >= 0, "0" & Math.Abs(Decimal.Parse(w金額37777)).ToString("000000000000"),
                                                                       "-" & Math.Abs(Decimal.Parse(w金額37777)).ToString("000000000000"))
 

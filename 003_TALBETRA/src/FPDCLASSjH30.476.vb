@@ -151,7 +151,8 @@ Partial Public Class FPDCLASSjH30
                     strSQLno = strSQLno & "t6.J0019 As t6_J0019"
                     ' The six aliases are inner-joined on NENDO, TCD and HCD, so a row comes back
                     ' only when all six DIV rows for that year and insurer exist. If any one of
-                    ' them is missing, nothing is read and every strBufArray entry stays Nothing.
+                    ' them is missing, nothing is read and every strBufArray entry keeps its start
+                    ' value.
                     strSQLno = strSQLno & " FROM JISY08F11A As t1,"
                     strSQLno = strSQLno & "JISY08F11A As t2,"
                     strSQLno = strSQLno & "JISY08F11A As t3,"
@@ -212,7 +213,7 @@ Partial Public Class FPDCLASSjH30
                         ' Only the first row is used; any further rows are ignored.
                         Rno_READER.Read()
 
-                        ' A null field leaves its entry Nothing instead of failing here.
+                        ' A null field leaves its entry at its start value instead of failing here.
                         If IsDBNull(Rno_READER("t1_J0001")) = False Then strBufArray(0) = Rno_READER("t1_J0001")
                         If IsDBNull(Rno_READER("t1_J0011")) = False Then strBufArray(1) = Rno_READER("t1_J0011")
                         If IsDBNull(Rno_READER("t1_J0012")) = False Then strBufArray(2) = Rno_READER("t1_J0012")
@@ -397,9 +398,8 @@ Partial Public Class FPDCLASSjH30
                     ' the summary row. Example: t4 (k = 3) goes to slot 51 and slots 109 to 116.
                     JISYFDW(48, OUTCNT) = If(LenB(JSDAT(0)) < 10, JSDAT(0) & New String(" ", 10 - LenB(JSDAT(0))), JSDAT(0))    '被保険者番号
 
-                    ' This line throws when JSDAT(6) is Nothing, since Decimal.Parse does not
-                    ' accept Nothing. A null sub-figure or a missing six-row set therefore stops
-                    ' the whole export with the wrapped exception from the Catch below.
+                    ' A null sub-figure or a missing six-row set leaves JSDAT(6) at "0", written as
+                    ' zero.
                     JISYFDW(85, OUTCNT) = If(JSDAT(6) >= 0, "0" & Math.Abs(Decimal.Parse(JSDAT(6))).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(JSDAT(6))).ToString("000000000000"))
                     JISYFDW(86, OUTCNT) = If(JSDAT(12) >= 0, "0" & Math.Abs(Decimal.Parse(JSDAT(12))).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(JSDAT(12))).ToString("000000000000"))
                     JISYFDW(87, OUTCNT) = If(JSDAT(18) >= 0, "0" & Math.Abs(Decimal.Parse(JSDAT(18))).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(JSDAT(18))).ToString("000000000000"))

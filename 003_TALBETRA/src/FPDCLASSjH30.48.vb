@@ -24,8 +24,8 @@ Partial Public Class FPDCLASSjH30
             Dim strREC As String = ""              '読込レコードデータ
             'ファイル読込用にストリーム作成
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
-            ' Code page 932 is Shift-JIS. The Substring offsets below count characters of the
-            ' decoded text, not bytes of the file.
+            ' Code page 932 is Shift-JIS. The layout is in bytes; DJIY0701FAL pads the name field so
+            ' that the Substring positions below, which count characters, match it.
             Dim br As New System.IO.StreamReader(gFILE, enc)
 
             'ファイル内容をすべて読込み
@@ -206,7 +206,7 @@ Partial Public Class FPDCLASSjH30
             Dim strREC As String = ""              '読込レコードデータ
             'ファイル読込用にストリーム作成
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
-            ' Shift-JIS decoding, and offsets are character positions as in the "01" reader.
+            ' Shift-JIS decoding, and the name field is padded as in the "01" reader.
             Dim br As New System.IO.StreamReader(gFILE, enc)
 
             'ファイル内容をすべて読込み

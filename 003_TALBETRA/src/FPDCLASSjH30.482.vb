@@ -68,8 +68,9 @@ Partial Public Class FPDCLASSjH30
 
                     'サブクエリー構築
                     SQL2 = ""
-                    ' Jcol is declared inside the loop, so every record starts with all slots
-                    ' Nothing. No value carries over from the previous insurer or year.
+                    ' Jcol is declared inside the loop, so every record starts with the amount
+                    ' slots at "0" and the others Nothing. No value carries over from the
+                    ' previous insurer or year.
                     SQL2 &= "SELECT t1.J0001 As t1_J0001,t1.J0011 As t1_J0011,t1.J0012 As t1_J0012,t1.J0013 As t1_J0013,t1.J0014 As t1_J0014,t1.J0015 As t1_J0015,t1.J0016 As t1_J0016,t1.J0017 As t1_J0017,t1.J0018 As t1_J0018,t1.J0019 As t1_J0019,"
                     SQL2 &= "t2.J0001 As t2_J0001,t2.J0011 As t2_J0011,t2.J0012 As t2_J0012,t2.J0013 As t2_J0013,t2.J0014 As t2_J0014,t2.J0015 As t2_J0015,t2.J0016 As t2_J0016,t2.J0017 As t2_J0017,t2.J0018 As t2_J0018,t2.J0019 As t2_J0019,"
                     SQL2 &= "t3.J0001 As t3_J0001,t3.J0011 As t3_J0011,t3.J0012 As t3_J0012,t3.J0013 As t3_J0013,t3.J0014 As t3_J0014,t3.J0015 As t3_J0015,t3.J0016 As t3_J0016,t3.J0017 As t3_J0017,t3.J0018 As t3_J0018,t3.J0019 As t3_J0019,"
@@ -78,8 +79,8 @@ Partial Public Class FPDCLASSjH30
                     SQL2 &= "t6.J0001 As t6_J0001,t6.J0011 As t6_J0011,t6.J0012 As t6_J0012,t6.J0013 As t6_J0013,t6.J0014 As t6_J0014,t6.J0015 As t6_J0015,t6.J0016 As t6_J0016,t6.J0017 As t6_J0017,t6.J0018 As t6_J0018,t6.J0019 As t6_J0019"
                     ' Six aliases of the same table, one per DIV 9 to 14, all tied to the current
                     ' record's NENDO, TCD and HCD. These are inner joins, so a row comes back only
-                    ' when all six DIV rows exist. If any one is missing, Jcol stays entirely
-                    ' Nothing for this record.
+                    ' when all six DIV rows exist. If any one is missing, Jcol keeps its start
+                    ' values for this record.
                     SQL2 &= " FROM JISY08F11B As t1,JISY08F11B As t2,JISY08F11B As t3,JISY08F11B As t4,JISY08F11B As t5,JISY08F11B As t6"
                     ' NENDO is read as a Date and matched as a yyyy/MM/dd literal. In a .NET
                     ' custom date format "/" is the current culture's date separator, so the
@@ -111,9 +112,8 @@ Partial Public Class FPDCLASSjH30
                         If IsDBNull(reader2("t1_J0001")) = False Then
                             ' Jcol index is 10*(k-1) plus a position, where k is the alias number
                             ' t1..t6. The position is 0 for J0001 and 1..9 for J0011..J0019, so
-                            ' t3_J0014 lands in Jcol(24). A NULL column leaves its slot Nothing.
-                            ' Fields below that pass a slot straight to Decimal.Parse throw on
-                            ' Nothing, so such a NULL makes the whole call fail.
+                            ' t3_J0014 lands in Jcol(24). A NULL column leaves its slot at its
+                            ' start value, so an amount is written as zero.
                             Jcol(0) = reader2("t1_J0001")
                         End If
                         If IsDBNull(reader2("t1_J0011")) = False Then

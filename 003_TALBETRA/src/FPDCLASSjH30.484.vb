@@ -388,9 +388,8 @@ Partial Public Class FPDCLASSjH30
 
                     ' Row t1 (DIV 24) puts its name in slot 48 and its amounts in 86 to 94, in
                     ' J0011 to J0019 order. Each later table moves the name up by 1 and the
-                    ' amounts up by 9, so t6 ends at 139. Every amount must be present and
-                    ' numeric, because Decimal.Parse throws on Nothing or on non-numeric text, and
-                    ' that ends the run.
+                    ' amounts up by 9, so t6 ends at 139. A missing amount is still "0" and is
+                    ' written as zero; non-numeric text makes Decimal.Parse throw and ends the run.
                     JISYFDW(48, OUTCNT) = If(LenB(w_t1_J0001) < 10, w_t1_J0001 & New String(" ", 10 - LenB(w_t1_J0001)), w_t1_J0001)
                     JISYFDW(86, OUTCNT) = If(w_t1_J0011 >= 0, "0" & Math.Abs(Decimal.Parse(w_t1_J0011)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(w_t1_J0011)).ToString("000000000000"))
                     JISYFDW(87, OUTCNT) = If(w_t1_J0012 >= 0, "0" & Math.Abs(Decimal.Parse(w_t1_J0012)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(w_t1_J0012)).ToString("000000000000"))

@@ -428,7 +428,6 @@ Partial Public Class FPDCLASSjH30
                     ' For example, 25 gives "0000000000025" and -3 gives "-000000000003". A small
                     ' negative value that rounds to 0 keeps the minus sign with all-zero digits. A
                     ' magnitude of 10^12 or more yields extra digits and widens the field.
-                    ' Decimal.Parse throws on a slot left Nothing.
                     JISYFDW(85, OUTCNT) = If(s7 >= 0, "0" & Abs(Decimal.Parse(s7)).ToString("000000000000"), "-" & Abs(Decimal.Parse(s7)).ToString("000000000000"))
                     JISYFDW(86, OUTCNT) = If(s13 >= 0, "0" & Abs(Decimal.Parse(s13)).ToString("000000000000"), "-" & Abs(Decimal.Parse(s13)).ToString("000000000000"))
                     JISYFDW(87, OUTCNT) = If(s19 >= 0, "0" & Abs(Decimal.Parse(s19)).ToString("000000000000"), "-" & Abs(Decimal.Parse(s19)).ToString("000000000000"))

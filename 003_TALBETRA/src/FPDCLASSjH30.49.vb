@@ -24,8 +24,8 @@ Partial Public Class FPDCLASSjH30
             Dim VBparts() As String
             Dim XR As String = ""
 
-            ' Code page 932 is Shift-JIS. Substring offsets below count characters of the decoded
-            ' string, not bytes.
+            ' Code page 932 is Shift-JIS. The layout is in bytes; DJIY0701FAL pads the name field so
+            ' that the Substring positions below, which count characters, match it.
             Dim enc As System.Text.Encoding =
             System.Text.Encoding.GetEncoding(932)
             Dim reader As New System.IO.StreamReader(gFILE, enc)

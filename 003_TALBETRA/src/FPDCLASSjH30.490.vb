@@ -465,10 +465,8 @@ Partial Public Class FPDCLASSjH30
                     ' category 6 uses 53 and 125 to 132. Fields 47 and 77 to 84 hold the parent
                     ' row.
                     JISYFDW(48, OUTCNT) = If(LenB(GYOUNAIYOU1S) < 10, GYOUNAIYOU1S & New String(" ", 10 - LenB(GYOUNAIYOU1S)), GYOUNAIYOU1S)
-                    ' An amount left Nothing, from a missing category row or a NULL column,
-                    ' reaches Decimal.Parse unconverted here and in the other unscaled fields.
-                    ' Decimal.Parse throws on Nothing, so the whole call fails through the Catch
-                    ' instead of writing an empty field.
+                    ' An amount from a missing category row or a NULL column is still "0" here and
+                    ' in the other unscaled fields, and is written as zero.
                     JISYFDW(85, OUTCNT) = If(GYOUNAIYOU1No1 >= 0, "0" & Math.Abs(Decimal.Parse(GYOUNAIYOU1No1)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(GYOUNAIYOU1No1)).ToString("000000000000"))
                     JISYFDW(86, OUTCNT) = If(GYOUNAIYOU1No2 >= 0, "0" & Math.Abs(Decimal.Parse(GYOUNAIYOU1No2)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(GYOUNAIYOU1No2)).ToString("000000000000"))
                     JISYFDW(87, OUTCNT) = If(GYOUNAIYOU1No3 >= 0, "0" & Math.Abs(Decimal.Parse(GYOUNAIYOU1No3)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(GYOUNAIYOU1No3)).ToString("000000000000"))

@@ -37,9 +37,8 @@ Partial Public Class FPDCLASSjH30
                     TCD = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     DIV = "00"
                     ' The key is the four-digit year, "000000", the prefecture code, field 2
-                    ' exactly as read, and DIV as two digits. For year 2025, prefecture "13" and
-                    ' field 2 "5" it is "202500000013500". Field 2 is not padded here, so "5" and
-                    ' "005" give different keys even though both are written as HCD 005.
+                    ' as three digits, and DIV as two digits. For year 2025, prefecture "13" and
+                    ' field 2 "5" it is "20250000001300500", the same as for "005" (HCD 005).
                     CHKKEY = Date.Parse(NENDO).ToString("yyyy") _
                                            & "000000" _
                                            & TCD _

@@ -114,7 +114,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' All six aliases must share NENDO, TCD and HCD with t1. A row therefore comes
                     ' back only when every DIV from 2 to 7 exists for the key. If one is missing,
-                    ' no row comes back and every t_ary slot stays Nothing.
+                    ' no row comes back and every t_ary slot keeps its start value.
                     tblSQL = tblSQL + " WHERE " _
                                 & "t1" & ".NENDO = " & "t2" & ".NENDO AND " & "t1" & ".TCD   = " & "t2" & ".TCD AND " & "t1" & ".HCD   = " & "t2" & ".HCD AND " _
                                 & "t1" & ".NENDO = " & "t3" & ".NENDO AND " & "t1" & ".TCD   = " & "t3" & ".TCD AND " & "t1" & ".HCD   = " & "t3" & ".HCD AND " _
@@ -494,11 +494,8 @@ Partial Public Class FPDCLASSjH30
 
                     '前期高齢者納付金等（事業主負担）充当前期繰入金の額
                     JISYFDW(48, OUTCNT) = If(LenB(ikou_zenkijyounoukinnp) < 10, ikou_zenkijyounoukinnp & New String(" ", (10 - LenB(ikou_zenkijyounoukinnp))), ikou_zenkijyounoukinnp)
-                    ' DIV=2 block (t1): code slot 48, amounts 86 to 94. Unlike field 140, these
-                    ' fields do not tolerate Nothing. CDbl gives 0, so the positive branch calls
-                    ' Decimal.Parse(Nothing), which throws ArgumentNullException and aborts the
-                    ' run. A missing DIV 2 to 7 row or a NULL column therefore fails the whole
-                    ' call; only the _c fields survive it.
+                    ' DIV=2 block (t1): code slot 48, amounts 86 to 94. A missing DIV 2 to 7 row
+                    ' or a NULL column leaves these amounts at "0", written as zero.
                     JISYFDW(86, OUTCNT) = If(CDbl(ikou_zenkijyounoukinnp_p) >= 0, "0" & Math.Abs(Decimal.Parse(ikou_zenkijyounoukinnp_p)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(ikou_zenkijyounoukinnp_p)).ToString("000000000000"))
                     JISYFDW(87, OUTCNT) = If(CDbl(ikou_zenkijyounoukinnp_t) >= 0, "0" & Math.Abs(Decimal.Parse(ikou_zenkijyounoukinnp_t)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(ikou_zenkijyounoukinnp_t)).ToString("000000000000"))
                     JISYFDW(88, OUTCNT) = If(CDbl(ikou_zenkijyounoukinnp_g) >= 0, "0" & Math.Abs(Decimal.Parse(ikou_zenkijyounoukinnp_g)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(ikou_zenkijyounoukinnp_g)).ToString("000000000000"))

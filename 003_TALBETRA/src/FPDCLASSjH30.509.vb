@@ -184,7 +184,7 @@ Partial Public Class FPDCLASSjH30
                     ' The six detail groups are the rows with DIV 17 to 22 (01+16 up to 06+16),
                     ' one step above the aggregate DIV 16. They are inner-joined on the same
                     ' NENDO, TCD and HCD, so the query returns a row only when all six exist. If
-                    ' even one is absent, no row comes back and every wD slot stays Nothing.
+                    ' even one is absent, no row comes back and every wD slot keeps its start value.
                     w_Sql = w_Sql & " AND t1.DIV=01+16" & _
                                     " AND t2.DIV=02+16" & _
                                     " AND t3.DIV=03+16" & _
@@ -556,10 +556,8 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(89, OUTCNT) = If(x0 >= 0, "0" & Math.Abs(Decimal.Parse(x0)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(x0)).ToString("000000000000"))
                     JISYFDW(90, OUTCNT) = If(y0 >= 0, "0" & Math.Abs(Decimal.Parse(y0)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(y0)).ToString("000000000000"))
                     JISYFDW(91, OUTCNT) = If(z0 >= 0, "0" & Math.Abs(Decimal.Parse(z0)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(z0)).ToString("000000000000"))
-                    ' Decimal.Parse is applied to every detail amount, so each of them must be
-                    ' present and numeric. A NULL column or a missing detail row leaves the slot
-                    ' Nothing, and Parse then throws. That ends the whole run through the Catch
-                    ' below.
+                    ' Decimal.Parse is applied to every detail amount. A NULL column or a missing
+                    ' detail row leaves the slot at "0", so the amount is written as zero.
                     JISYFDW(92, OUTCNT) = If(aa0 >= 0, "0" & Math.Abs(Decimal.Parse(aa0 * 100000)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(aa0 * 100000)).ToString("000000000000"))
                     JISYFDW(93, OUTCNT) = If(ab0 >= 0, "0" & Math.Abs(Decimal.Parse(ab0)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(ab0)).ToString("000000000000"))
                     JISYFDW(94, OUTCNT) = If(ac0 >= 0, "0" & Math.Abs(Decimal.Parse(ac0)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(ac0)).ToString("000000000000"))

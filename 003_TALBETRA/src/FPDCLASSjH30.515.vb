@@ -126,7 +126,7 @@ Partial Public Class FPDCLASSjH30
                         ' for the key, the further combinations are ignored.
                         SUBDR.Read()
 
-                        ' A null column leaves its ARY element Nothing, so blank and missing
+                        ' A null column leaves its ARY element at its start value, so blank and missing
                         ' values are treated alike below.
                         If IsDBNull(SUBDR("t1_J0001")) = False Then
                             ARY(00) = SUBDR("t1_J0001")
@@ -292,9 +292,8 @@ Partial Public Class FPDCLASSjH30
                         End If
                     End If
 
-                    ' An amount left Nothing makes the formatting below throw, because
-                    ' Decimal.Parse throws on Nothing. That happens when the joined row was
-                    ' missing or the column was null. The whole call then fails through the Catch.
+                    ' An amount is still "0" when the joined row was missing or the column was
+                    ' null, and is then written as zero.
                     ' The _34 variables hold the t4 values (ARY 27 to 35).
                     Dim J0001_1 As String = ARY(00)
                     Dim J0001_2 As String = ARY(09)

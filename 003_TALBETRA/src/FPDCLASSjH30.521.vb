@@ -188,7 +188,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' The self-join returns a row only when all six category rows exist for the
                     ' same NENDO, TCD and HCD. If any one is missing, nothing is read and every
-                    ' strj slot stays Nothing.
+                    ' strj slot keeps its start value ("0" for the amounts).
                     mySQL_S = mySQL_S & " WHERE t1.NENDO = t2.NENDO AND t1.TCD   = t2.TCD AND t1.HCD   = t2.HCD"
                     mySQL_S = mySQL_S & " AND t1.NENDO = t3.NENDO AND t1.TCD   = t3.TCD AND t1.HCD   = t3.HCD"
                     mySQL_S = mySQL_S & " AND t1.NENDO = t4.NENDO AND t1.TCD   = t4.TCD AND t1.HCD   = t4.HCD"
@@ -214,7 +214,7 @@ Partial Public Class FPDCLASSjH30
                     ' Only the first joined row is used.
                     If joy7_myconn_S.HasRows AndAlso joy7_myconn_S.Read() Then
 
-                        ' A DBNull column leaves its slot Nothing.
+                        ' A DBNull column leaves its slot at its start value.
                         If Not IsDBNull(joy7_myconn_S("t1_J0001")) Then
                             strj(0) = joy7_myconn_S("t1_J0001")
                         End If

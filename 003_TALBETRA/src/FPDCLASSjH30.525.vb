@@ -149,7 +149,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' All six aliases are the same table, joined on NENDO, TCD and HCD. If even
                     ' one of the six DIV rows is missing for this fund and year, the join returns
-                    ' no row at all, and every companion value stays Nothing.
+                    ' no row at all, and every companion value keeps its start value.
                     sql1 = sql1 & " WHERE t1.NENDO = t2.NENDO AND t1.TCD   = t2.TCD AND t1.HCD   = t2.HCD" & _
                     " AND t1.NENDO = t3.NENDO AND t1.TCD   = t3.TCD AND t1.HCD   = t3.HCD" & _
                     " AND t1.NENDO = t4.NENDO AND t1.TCD   = t4.TCD AND t1.HCD   = t4.HCD" & _
@@ -470,8 +470,8 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(48, OUTCNT) = If(LenB(ni1) < 10, ni1 & Space(10 - LenB(ni1)), ni1)
                     ' Companion values are strings. The sign test goes through CDbl, while the
                     ' digits come from Decimal.Parse, so the text must be accepted by both. When
-                    ' the companion query found no row, these strings are Nothing, Decimal.Parse
-                    ' throws, and the Catch below rewraps the error.
+                    ' the companion query found no row, these strings are still "0" and are
+                    ' written as zero.
                     JISYFDW(85, OUTCNT) = If(CDbl(san1) >= 0, "0" & Math.Abs(Decimal.Parse(san1)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(san1)).ToString("000000000000"))
                     JISYFDW(86, OUTCNT) = If(CDbl(shi1) >= 0, "0" & Math.Abs(Decimal.Parse(shi1)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(shi1)).ToString("000000000000"))
                     JISYFDW(87, OUTCNT) = If(CDbl(go1) >= 0, "0" & Math.Abs(Decimal.Parse(go1)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(go1)).ToString("000000000000"))

@@ -222,8 +222,8 @@ Partial Public Class FPDCLASSjH30
                     strOLDHCD = Refer("保険者マスタ", "OLDHCD", "HCD=" & WW("tb1_HCD") & " and TCD=" & WW("tb1_TCD"))
                     If strOLDHCD = "0" Then strOLDHCD = ""
                     ' A nonzero OLDHCD replaces HCD in every record header. Both "0" and an empty
-                    ' value mean the current HCD is used. The lookup filters on HCD alone, without
-                    ' TCD. The rate bands and the type code still use tb1_HCD.
+                    ' value mean the current HCD is used. The lookup filters on HCD and TCD. The
+                    ' rate bands and the type code still use tb1_HCD.
                     Dim strHCD As String = If(strOLDHCD = "", WW("tb1_HCD"), strOLDHCD)
                     ' A value of "7" becomes "007". Val turns a non-numeric code into 0.
                     Dim strHEADHCD As String = Val(strHCD).ToString("000")

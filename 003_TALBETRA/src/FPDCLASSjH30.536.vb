@@ -340,9 +340,8 @@ Partial Public Class FPDCLASSjH30
                     ' The signed amount layout is one sign character and then twelve digits, 13
                     ' characters in all. Zero or positive gets "0" and negative gets "-". For
                     ' example, 1234 gives "0000000001234" and -56 gives "-000000000056". The
-                    ' string is compared with 0 numerically through late binding. An empty or
-                    ' Nothing slot reaches Decimal.Parse and raises an exception, which the Catch
-                    ' rewraps.
+                    ' string is compared with 0 numerically through late binding. An amount slot
+                    ' not filled is still "0" and is written as zero.
                     JISYFDW(85, OUTCNT) = If(t1_J0011_SEG1 >= 0, "0" & Math.Abs(Decimal.Parse(t1_J0011_SEG1)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(t1_J0011_SEG1)).ToString("000000000000")) '②　小項目１②  [小項目１]
                     JISYFDW(86, OUTCNT) = If(t1_J0012_SEG1 >= 0, "0" & Math.Abs(Decimal.Parse(t1_J0012_SEG1)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(t1_J0012_SEG1)).ToString("000000000000")) '②　小項目１②  [小項目１]
                     JISYFDW(87, OUTCNT) = If(t1_J0013_SEG1 >= 0, "0" & Math.Abs(Decimal.Parse(t1_J0013_SEG1)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(t1_J0013_SEG1)).ToString("000000000000")) '②　小項目１②  [小項目１]

@@ -227,9 +227,8 @@ Partial Public Class FPDCLASSjH30
                     '-------------------------------------------------------------------------------------------------------------------------------
 
                     JISYFDW(48, OUTCNT) = If(LenB(Y1data0) < 10, Y1data0 & New String(" ", 10 - LenB(Y1data0)), Y1data0)
-                    ' A slot left Nothing because there was no companion row or the column was
-                    ' null reaches Decimal.Parse, which throws. The Catch then ends the whole
-                    ' export.
+                    ' A slot not filled because there was no companion row or the column was null
+                    ' is still "0" and is written as zero.
                     JISYFDW(85, OUTCNT) = If(Y1data1 >= 0, "0" & Math.Abs(Decimal.Parse(Y1data1)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(Y1data1)).ToString("000000000000"))
                     JISYFDW(86, OUTCNT) = If(Y1data2 >= 0, "0" & Math.Abs(Decimal.Parse(Y1data2)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(Y1data2)).ToString("000000000000"))
                     JISYFDW(87, OUTCNT) = If(Y1data3 >= 0, "0" & Math.Abs(Decimal.Parse(Y1data3)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(Y1data3)).ToString("000000000000"))

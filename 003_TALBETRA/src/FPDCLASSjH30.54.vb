@@ -22,8 +22,8 @@ Partial Public Class FPDCLASSjH30
             Dim BUFARR() As String = Nothing
             Dim BUFDATA As String = ""
 
-            ' Code page 932 is Shift-JIS. The Substring offsets below count decoded characters, so
-            ' a double-byte character takes one position.
+            ' Code page 932 is Shift-JIS. The layout is in bytes; DJIY0701FAL pads the name field so
+            ' that the Substring positions below, which count characters, match it.
             Dim code As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
             Dim sr As New System.IO.StreamReader(gFILE, code)
             Dim txt As String = sr.ReadToEnd

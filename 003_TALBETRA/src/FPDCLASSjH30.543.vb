@@ -114,7 +114,8 @@ Partial Public Class FPDCLASSjH30
                     If RT.HasRows AndAlso RT.Read Then
                         ' Slot layout: category n (t1 to t6) takes slots (n-1)*10 to (n-1)*10+9.
                         ' The first slot holds its J0001 code and the next nine hold J0011 to
-                        ' J0019. A NULL column leaves its slot Nothing.
+                        ' J0019. A NULL column leaves its slot at its start value ("0" for the
+                        ' amounts).
                         If Not IsDBNull(RT("t1_J0001")) Then イチバンゴウ(0) = RT("t1_J0001")
                         If Not IsDBNull(RT("t1_J0011")) Then イチバンゴウ(1) = RT("t1_J0011")
                         If Not IsDBNull(RT("t1_J0012")) Then イチバンゴウ(2) = RT("t1_J0012")

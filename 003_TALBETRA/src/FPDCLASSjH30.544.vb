@@ -233,8 +233,7 @@ Partial Public Class FPDCLASSjH30
                     'XXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXX 
                     JISYFDW(48, OUTCNT) = If(LenB(J0001) < 10, J0001 & Space(10 - LenB(J0001)), J0001) '48:59 【保険者名】全角5文字（１０バイト）の範囲内で記載する。全角５文字に満たない場合は、右側スペース７Ｆ
                     ' If the DIV 18 row or the JISY08F22C row is missing, or a column is NULL,
-                    ' that entry stays Nothing and Decimal.Parse throws, so the whole call fails
-                    ' with no partial result.
+                    ' that entry stays "0" and is written as zero.
                     JISYFDW(86, OUTCNT) = If(J0011 >= 0, "0" & Math.Abs(Decimal.Parse(J0011)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(J0011)).ToString("000000000000")) '78:89 【標準報酬月額（百万円）】１円単位
                     JISYFDW(87, OUTCNT) = If(J0012 >= 0, "0" & Math.Abs(Decimal.Parse(J0012)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(J0012)).ToString("000000000000")) '90:101 【標準賞与額（百万円）】１円単位
                     JISYFDW(88, OUTCNT) = If(J0013 >= 0, "0" & Math.Abs(Decimal.Parse(J0013)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(J0013)).ToString("000000000000")) '102:113 【保険料（一般勘定）】１円単位

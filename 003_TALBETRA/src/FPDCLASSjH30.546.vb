@@ -189,8 +189,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(84, OUTCNT) = If(sdr("tb1_J0019") >= 0, "0" & Math.Abs(Decimal.Parse(CStr(sdr("tb1_J0019")))).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(CStr(sdr("tb1_J0019")))).ToString("000000000000"))
                     JISYFDW(48, OUTCNT) = If(LenB(sJ0001) < 10, sJ0001 & New String(" "c, 10 - LenB(sJ0001)), sJ0001)
                     ' If the related-year row is missing or a field is DBNull, the value stays
-                    ' Nothing. CDbl reads that as 0, but Decimal.Parse throws, so the whole call
-                    ' fails.
+                    ' "0" and is written as zero.
                     JISYFDW(85, OUTCNT) = If(CDbl(sJ0011) >= 0, "0" & Math.Abs(Decimal.Parse(sJ0011)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(sJ0011)).ToString("000000000000"))
                     JISYFDW(86, OUTCNT) = If(CDbl(sJ0012) >= 0, "0" & Math.Abs(Decimal.Parse(sJ0012)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(sJ0012)).ToString("000000000000"))
                     JISYFDW(87, OUTCNT) = If(CDbl(sJ0013) >= 0, "0" & Math.Abs(Decimal.Parse(sJ0013)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(sJ0013)).ToString("000000000000"))

@@ -486,10 +486,8 @@ Partial Public Class FPDCLASSjH30
                     '3002
                     JISYFDW(48, OUTCNT) = If(LenB(strJ0001_1) < 10, strJ0001_1 & Space(10 - LenB(strJ0001_1)), strJ0001_1)
                     ' DIV 2 amounts fill 86 to 94. In general an amount's field is 77 + 9*(DIV-1)
-                    ' + (n-11) for J00n, so DIV 4 J0013 is 77+27+2 = 106. A NULL left in a slot
-                    ' reaches Decimal.Parse as Nothing for every amount except J0017, where the
-                    ' multiplication converts it first. Decimal.Parse then throws and ends the run
-                    ' through the Catch.
+                    ' + (n-11) for J00n, so DIV 4 J0013 is 77+27+2 = 106. A NULL or missing amount
+                    ' stays "0" and is written as zero.
                     JISYFDW(86, OUTCNT) = If(strJ0011_1 >= 0, "0" & Math.Abs(Decimal.Parse(strJ0011_1)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(strJ0011_1)).ToString("000000000000"))
                     JISYFDW(87, OUTCNT) = If(strJ0012_1 >= 0, "0" & Math.Abs(Decimal.Parse(strJ0012_1)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(strJ0012_1)).ToString("000000000000"))
                     JISYFDW(88, OUTCNT) = If(strJ0013_1 >= 0, "0" & Math.Abs(Decimal.Parse(strJ0013_1)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(strJ0013_1)).ToString("000000000000"))

@@ -37,8 +37,8 @@ Partial Public Class FPDCLASSjH30
             'ファイル読込
             Dim objReader As New System.IO.StreamReader(gFILE,
                                                          SJIS)
-            ' Decoded with code page 932, so every Substring offset below counts characters, not
-            ' bytes; a double-byte character takes one position.
+            ' Code page 932 is Shift-JIS. The layout is in bytes; DJIY0701FAL pads the name field so
+            ' that the Substring positions below, which count characters, match it.
             Dim wALL As String = objReader.ReadToEnd()
             Dim wSTART As Integer = 0
 

@@ -85,7 +85,7 @@ Partial Public Class FPDCLASSjH30
                     w_Sql = ""
                     ' The six aliases are a self-join of the same year, prefecture and insurer on
                     ' DIV 2 to 7, giving one wide row. Since these are inner joins, a missing DIV
-                    ' row for any level returns no row at all, and every slot stays Nothing.
+                    ' row for any level returns no row at all, and every slot keeps its start value.
                     w_Sql = w_Sql & "SELECT" &
                              " t1.J0001 As t1_J0001,t1.J0011 As t1_J0011,t1.J0012 As t1_J0012,t1.J0013 As t1_J0013,t1.J0014 As t1_J0014,t1.J0015 As t1_J0015,t1.J0016 As t1_J0016,t1.J0017 As t1_J0017,t1.J0018 As t1_J0018,t1.J0019 As t1_J0019" &
                              ",t2.J0001 As t2_J0001,t2.J0011 As t2_J0011,t2.J0012 As t2_J0012,t2.J0013 As t2_J0013,t2.J0014 As t2_J0014,t2.J0015 As t2_J0015,t2.J0016 As t2_J0016,t2.J0017 As t2_J0017,t2.J0018 As t2_J0018,t2.J0019 As t2_J0019" &
@@ -321,9 +321,8 @@ Partial Public Class FPDCLASSjH30
                     'モジュールに追加50-1
                     JISYFDW(48, OUTCNT) = If(modString.LenB(jpc1_1) < 10, jpc1_1 & New String(" "c, 10 - modString.LenB(jpc1_1)), jpc1_1)
                     ' Because the breakdown values are strings, ">= 0" is a late-bound numeric
-                    ' conversion. A slot left Nothing by a NULL column or a missing DIV row
-                    ' reaches Decimal.Parse as Nothing, which throws. The Catch then aborts the
-                    ' whole run, so every breakdown value must be present.
+                    ' conversion. A slot not filled because of a NULL column or a missing DIV row
+                    ' is still "0" and is written as zero.
                     JISYFDW(86, OUTCNT) = If(jpc2_1 >= 0, "0" & Math.Abs(Decimal.Parse(jpc2_1)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(jpc2_1)).ToString("000000000000"))
                     JISYFDW(87, OUTCNT) = If(jpc3_1 >= 0, "0" & Math.Abs(Decimal.Parse(jpc3_1)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(jpc3_1)).ToString("000000000000"))
                     JISYFDW(88, OUTCNT) = If(jpc4_1 >= 0, "0" & Math.Abs(Decimal.Parse(jpc4_1)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(jpc4_1)).ToString("000000000000"))
@@ -405,7 +404,7 @@ Partial Public Class FPDCLASSjH30
             'レコードセットを閉じる
             If rn Is Nothing Then
             Else
-                ' Only the outer reader is disposed here.
+                ' The readers are disposed here.
                 rn.Dispose()
             End If
         End Try

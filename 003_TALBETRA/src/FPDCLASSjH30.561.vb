@@ -281,9 +281,8 @@ Partial Public Class FPDCLASSjH30
 
                     JISYFDW(48, OUTCNT) = If(LenB(a) < 10, a & Space(10 - LenB(a)), a)
                     ' Under Option Strict Off a string compared with 0 is converted to a number.
-                    ' An entry left Nothing passes this test as zero, but Decimal.Parse then
-                    ' throws, so a missing detail row or a null column ends the whole call in the
-                    ' catch below.
+                    ' An entry not filled because of a missing detail row or a null column is
+                    ' still "0" and is written as zero.
                     JISYFDW(86, OUTCNT) = If(b >= 0, "0" & Math.Abs(Decimal.Parse(b)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(b)).ToString("000000000000"))
                     JISYFDW(87, OUTCNT) = If(c >= 0, "0" & Math.Abs(Decimal.Parse(c)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(c)).ToString("000000000000"))
                     JISYFDW(88, OUTCNT) = If(d >= 0, "0" & Math.Abs(Decimal.Parse(d)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(d)).ToString("000000000000"))

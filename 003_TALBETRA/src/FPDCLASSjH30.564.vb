@@ -389,7 +389,7 @@ SQLEXE:
                     '地域
                     JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dataReader!tb1_HCD & " and TCD=" & dataReader!tb1_TCD)).ToString("0")
 
-                    ' Field 5 above looks up 保険者マスタ by HCD alone, without TCD, and Val turns a
+                    ' Field 5 above looks up 保険者マスタ by HCD and TCD, and Val turns a
                     ' non-numeric result into "0". Field 6 is 84 spaces of filler.
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
 

@@ -101,7 +101,7 @@ Partial Public Class FPDCLASSjH30
                     strSQL2 = strSQL2 & " WHERE "
                     ' Each of the six aliases must find its row. If any DIV from 2 to 7 is missing
                     ' for this year and insurer, the join returns no row and every slot in strYear
-                    ' stays Nothing.
+                    ' keeps its start value.
                     strSQL2 = strSQL2 & "t1.NENDO = t2.NENDO"
                     strSQL2 = strSQL2 & " AND t1.TCD   = t2.TCD"
                     strSQL2 = strSQL2 & " AND t1.HCD   = t2.HCD"
@@ -563,9 +563,8 @@ Partial Public Class FPDCLASSjH30
                                 t1_J0001_金額 & New String(" ", 10 - LenB(t1_J0001_金額)), _
                                 t1_J0001_金額)
 
-                    ' Each amount slot must hold a numeric string. Both branches call
-                    ' Decimal.Parse, which throws on Nothing, so a NULL column or a missing
-                    ' breakdown row aborts the whole run through the Catch below.
+                    ' Each amount slot holds a numeric string; a NULL column or a missing
+                    ' breakdown row leaves it at "0", written as zero.
                     JISYFDW(86, OUTCNT) = If(t1_J0011_金額 >= 0, "0" & Math.Abs(Decimal.Parse(t1_J0011_金額)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(t1_J0011_金額)).ToString("000000000000"))
                     JISYFDW(87, OUTCNT) = If(t1_J0012_金額 >= 0, "0" & Math.Abs(Decimal.Parse(t1_J0012_金額)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(t1_J0012_金額)).ToString("000000000000"))
                     JISYFDW(88, OUTCNT) = If(t1_J0013_金額 >= 0, "0" & Math.Abs(Decimal.Parse(t1_J0013_金額)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(t1_J0013_金額)).ToString("000000000000"))

@@ -112,8 +112,8 @@ Partial Public Class FPDCLASSjH30
 
                     ' The six-way self-join returns a row only if all six category rows exist for
                     ' the same year, prefecture and insurer. If any one is missing there is no
-                    ' row, every myWork slot stays Nothing, and Decimal.Parse below throws, which
-                    ' ends the whole export.
+                    ' row, and every myWork slot keeps its start value, so the amounts are written
+                    ' as zero.
                     mySQL2 += " WHERE t1.NENDO = t2.NENDO AND t1.TCD   = t2.TCD AND t1.HCD   = t2.HCD" _
                             & " AND t1.NENDO = t3.NENDO AND t1.TCD   = t3.TCD AND t1.HCD   = t3.HCD" _
                             & " AND t1.NENDO = t4.NENDO AND t1.TCD   = t4.TCD AND t1.HCD   = t4.HCD" _
@@ -181,8 +181,7 @@ Partial Public Class FPDCLASSjH30
                         ' ignored.
                         rsTmp2.Read()
 
-                        ' A NULL column leaves its slot as Nothing. A Nothing amount later makes
-                        ' Decimal.Parse throw.
+                        ' A NULL column leaves its slot at its start value ("0" for the amounts).
                         If IsDBNull(rsTmp2("t1_J0001")) = False Then
                             myWork(0) = rsTmp2("t1_J0001")
                         End If

@@ -425,9 +425,8 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(48, OUTCNT) = If(LenB(t1_J0001) < 10,
                                          t1_J0001 & New String(" "c, 10 - LenB(t1_J0001)),
                                          t1_J0001)
-                    ' Decimal.Parse throws on Nothing or non-numeric text. A slot left empty
-                    ' because its column was NULL therefore aborts the whole run through the Catch
-                    ' below.
+                    ' Decimal.Parse throws on non-numeric text. A slot not filled because its column
+                    ' was NULL is still "0" and is written as zero.
                     JISYFDW(85, OUTCNT) = If(t1_J0011 >= 0,
                                              "0" & Math.Abs(Decimal.Parse(t1_J0011)).ToString("000000000000"),
                                              "-" & Math.Abs(Decimal.Parse(t1_J0011)).ToString("000000000000"))

@@ -12,8 +12,8 @@ Partial Public Class FPDCLASSjH30
 
             Dim tArray() As String = Nothing
             Dim rstr As String = ""
-            ' Code page 932 is Shift-JIS. The Substring offsets below count decoded characters,
-            ' not file bytes, so a double-byte character takes one position.
+            ' Code page 932 is Shift-JIS. The layout is in bytes; DJIY0701FAL pads the name field so
+            ' that the Substring positions below, which count characters, match it.
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
 
             Dim sr As System.IO.StreamReader = New System.IO.StreamReader(gFILE, enc)

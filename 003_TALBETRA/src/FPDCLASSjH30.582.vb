@@ -275,10 +275,8 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(84, OUTCNT) = If(rs1.Item("tb1_J0018") >= 0, "0" & Math.Abs(Decimal.Parse(rs1.Item("tb1_J0018"))).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(rs1.Item("tb1_J0018"))).ToString("000000000000"))
                     JISYFDW(85, OUTCNT) = If(rs1.Item("tb1_J0019") >= 0, "0" & Math.Abs(Decimal.Parse(rs1.Item("tb1_J0019"))).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(rs1.Item("tb1_J0019"))).ToString("000000000000"))
                     JISYFDW(48, OUTCNT) = If(LenB(work00001112) < 10, work00001112 & Space(10 - LenB(work00001112)), work00001112)
-                    ' A NULL in a detail row leaves its fldBuf slot Nothing. That slot passes the
-                    ' >= 0 test, and Decimal.Parse of Nothing then throws ArgumentNullException,
-                    ' ending the whole run through the Catch below. The same happens to every slot
-                    ' when the detail query returns no row.
+                    ' A NULL in a detail row leaves its fldBuf amount slot at "0", written as zero.
+                    ' The same happens to every slot when the detail query returns no row.
                     JISYFDW(86, OUTCNT) = If(work00001118 >= 0, "0" & Math.Abs(Decimal.Parse(work00001118)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(work00001118)).ToString("000000000000"))
                     JISYFDW(87, OUTCNT) = If(work00001124 >= 0, "0" & Math.Abs(Decimal.Parse(work00001124)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(work00001124)).ToString("000000000000"))
                     JISYFDW(88, OUTCNT) = If(work00001130 >= 0, "0" & Math.Abs(Decimal.Parse(work00001130)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(work00001130)).ToString("000000000000"))

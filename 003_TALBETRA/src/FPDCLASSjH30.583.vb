@@ -145,8 +145,8 @@ Partial Public Class FPDCLASSjH30
                         If Not IsDBNull(DR2("t1_J2508")) Then s2(6) = DR2("t1_J2508")
                         If Not IsDBNull(DR2("t1_J2509")) Then s2(7) = DR2("t1_J2509")
                     End If
-                    ' These must all be numeric. A missing DIV 18 or JISY08F22B row leaves Nothing
-                    ' here, Decimal.Parse then throws, and the whole call fails.
+                    ' These must all be numeric. A missing DIV 18 or JISY08F22B row leaves "0"
+                    ' here, written as zero.
                     J0001 = s1(0)
                     J0011 = s1(1)
                     J0012 = s1(2)

@@ -16,8 +16,8 @@ Partial Public Class FPDCLASSjH30
         Try
             If System.IO.File.Exists(gFILE) = False Then Exit Function
             Dim r As String = ""
-            ' Code page 932 is Shift-JIS. After decoding, every Substring position below counts
-            ' characters, not bytes, so a double-byte character takes one position.
+            ' Code page 932 is Shift-JIS. The layout is in bytes; DJIY0701FAL pads the name field so
+            ' that the Substring positions below, which count characters, match it.
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
             Dim cnt As Integer
             Dim PNTF As Integer

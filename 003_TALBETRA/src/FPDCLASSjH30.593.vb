@@ -171,7 +171,8 @@ Partial Public Class FPDCLASSjH30
 
                     ' All six copies must share NENDO, TCD, HCD and KBN. A result row therefore
                     ' exists only when the key has a row for every DIV from 11 to 16. If any one
-                    ' of them is missing, the join returns nothing and all 60 slots stay Nothing.
+                    ' of them is missing, the join returns nothing and all 60 slots keep their
+                    ' start values.
                     SQLcmd &=
                         " WHERE t1.NENDO = t2.NENDO" &
                         " AND t1.TCD   = t2.TCD" &
@@ -554,9 +555,8 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(48, OUTCNT) = If(modString.LenB(wJ001(0)) < 10, wJ001(0) & New String(" ", (10 - modString.LenB(wJ001(0)))), wJ001(0))
                     ' Group g's nine amounts go to slots 86 + 9 × g through 94 + 9 × g, after the
                     ' cumulative block 77–85. Example: J0015 of group 2 goes to 86 + 18 + 4 = 108.
-                    ' A NULL figure or an absent group row leaves Nothing in these arrays.
-                    ' Decimal.Parse does not accept Nothing, so such a value ends the run with an
-                    ' exception.
+                    ' A NULL figure or an absent group row leaves "0" in these arrays, written as
+                    ' zero.
                     JISYFDW(86, OUTCNT) = If(wJ011(0) >= 0, "0" & Abs(Decimal.Parse(wJ011(0))).ToString("000000000000"), "-" & Abs(Decimal.Parse(wJ011(0))).ToString("000000000000"))
                     JISYFDW(87, OUTCNT) = If(wJ012(0) >= 0, "0" & Abs(Decimal.Parse(wJ012(0))).ToString("000000000000"), "-" & Abs(Decimal.Parse(wJ012(0))).ToString("000000000000"))
                     JISYFDW(88, OUTCNT) = If(wJ013(0) >= 0, "0" & Abs(Decimal.Parse(wJ013(0))).ToString("000000000000"), "-" & Abs(Decimal.Parse(wJ013(0))).ToString("000000000000"))

@@ -207,9 +207,8 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(84, OUTCNT) = If(cmd("tb1_J0019") >= 0, "0", "-") & Math.Abs(Decimal.Parse(cmd("tb1_J0019"))).ToString("000000000000")        '介護職員処遇改善交付金　　　　　  84
                     '(94)氏名  (10)
                     JISYFDW(48, OUTCNT) = (If(LenB(W6_1) < 10, W6_1 & New String(" ", 10 - LenB(W6_1)), W6_1))
-                    ' Every amount must be present. Decimal.Parse throws on Nothing, which happens
-                    ' when a detail query finds no row or a NULL. The Catch then aborts the whole
-                    ' run.
+                    ' An amount whose detail query finds no row or a NULL is still "0" and is
+                    ' written as zero.
                     JISYFDW(85, OUTCNT) = If(W6_2 >= 0, "0", "-") & Math.Abs(Decimal.Parse(W6_2)).ToString("000000000000")   '3ページ第61号  85
                     JISYFDW(86, OUTCNT) = If(W6_3 >= 0, "0", "-") & Math.Abs(Decimal.Parse(W6_3)).ToString("000000000000")   '第五十二号　  86
                     JISYFDW(87, OUTCNT) = If(W6_4 >= 0, "0", "-") & Math.Abs(Decimal.Parse(W6_4)).ToString("000000000000")   '第五十五号　  87

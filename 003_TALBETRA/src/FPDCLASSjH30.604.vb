@@ -93,8 +93,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' Only the first joined row is read. The inner join needs all six DIV rows (20
                     ' to 25) for this year, prefecture and insurer. If any of them is missing, or
-                    ' a column is NULL, its WK slot stays Nothing and the numeric formatting below
-                    ' raises an exception for the whole call.
+                    ' a column is NULL, its WK amount slot stays "0" and is written as zero.
                     If objFPDra1.HasRows = True AndAlso objFPDra1.Read() Then
 
                         If IsDBNull(objFPDra1.Item("t1_J0001")) = False Then WK(0) = CType(objFPDra1.Item("t1_J0001"), String)

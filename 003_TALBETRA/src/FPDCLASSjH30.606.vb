@@ -188,7 +188,7 @@ Partial Public Class FPDCLASSjH30
                     ' The database evaluates these sums, so the detail rows are DIV 29 to 34, just
                     ' above the DIV 28 summary row. These are inner joins, so all six rows must
                     ' exist for the key. If any one is missing, the query returns no row and every
-                    ' slot of sg_JOY07 stays Nothing.
+                    ' slot of sg_JOY07 keeps its start value.
                     strSQL1 = strSQL1 & " AND " & _
                         "t1.DIV=01+28 AND t2.DIV=02+28 AND t3.DIV=03+28 AND t4.DIV=04+28 AND t5.DIV=05+28 AND t6.DIV=06+28"
 
@@ -490,9 +490,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(84, OUTCNT) = If(rs("tb1_J0019") >= 0, "0" & Math.Abs(Decimal.Parse(rs("tb1_J0019"))).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(rs("tb1_J0019"))).ToString("000000000000"))
 
                     JISYFDW(48, OUTCNT) = If(LenB(sg1_J0001) < 10, sg1_J0001 & New String(" "c, 10 - LenB(sg1_J0001)), sg1_J0001)
-                    ' A slot left Nothing reaches Decimal.Parse in both branches of every amount
-                    ' line and throws. That ends the whole run through the Catch, so one missing
-                    ' detail value stops every remaining record.
+                    ' A missing detail value is still "0" here and is written as zero.
                     JISYFDW(85, OUTCNT) = If(sg1_J0011 >= 0, "0" & Math.Abs(Decimal.Parse(sg1_J0011)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(sg1_J0011)).ToString("000000000000"))
                     JISYFDW(86, OUTCNT) = If(sg1_J0012 >= 0, "0" & Math.Abs(Decimal.Parse(sg1_J0012)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(sg1_J0012)).ToString("000000000000"))
                     JISYFDW(87, OUTCNT) = If(sg1_J0013 >= 0, "0" & Math.Abs(Decimal.Parse(sg1_J0013)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(sg1_J0013)).ToString("000000000000"))

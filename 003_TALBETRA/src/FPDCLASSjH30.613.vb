@@ -218,7 +218,7 @@ Partial Public Class FPDCLASSjH30
 					' Only the first matching row is used; any further rows for the same key are
 					' ignored.
 					If dr2.HasRows AndAlso dr2.Read() Then
-						' A NULL column leaves its slot as Nothing instead of failing here.
+						' A NULL column leaves its slot at its start value instead of failing here.
 						If IsDBNull(dr2("t1_J0001")) = False Then
 							AL(0) = dr2("t1_J0001")
 						End If

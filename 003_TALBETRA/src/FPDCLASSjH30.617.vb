@@ -245,9 +245,8 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(87, OUTCNT) = If(O_J0013_1 >= 0, "0" & Math.Abs(Decimal.Parse(O_J0013_1)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(O_J0013_1)).ToString("000000000000"))
                     JISYFDW(88, OUTCNT) = If(O_J0014_1 >= 0, "0" & Math.Abs(Decimal.Parse(O_J0014_1)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(O_J0014_1)).ToString("000000000000"))
                     JISYFDW(89, OUTCNT) = If(O_J0015_1 >= 0, "0" & Math.Abs(Decimal.Parse(O_J0015_1)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(O_J0015_1)).ToString("000000000000"))
-                    ' A detail value left as Nothing (no detail row, or a null column) reaches
-                    ' Decimal.Parse as Nothing, which throws, and the whole call ends through the
-                    ' Catch block.
+                    ' A detail value not filled (no detail row, or a null column) is still "0" and
+                    ' is written as zero.
                     JISYFDW(90, OUTCNT) = If(O_J0017_1 >= 0, "0" & Math.Abs(Decimal.Parse(O_J0017_1 * 100000)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(O_J0017_1 * 100000)).ToString("000000000000"))
                     JISYFDW(91, OUTCNT) = If(O_J0018_1 >= 0, "0" & Math.Abs(Decimal.Parse(O_J0018_1)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(O_J0018_1)).ToString("000000000000"))
                     JISYFDW(92, OUTCNT) = If(O_J0019_1 >= 0, "0" & Math.Abs(Decimal.Parse(O_J0019_1)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(O_J0019_1)).ToString("000000000000"))

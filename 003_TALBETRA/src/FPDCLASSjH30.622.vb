@@ -291,9 +291,8 @@ Partial Public Class FPDCLASSjH30
 					JISYFDW(85, OUTCNT) = If(dbReader1("tb1_J0019") >= 0, "0" & Math.Abs(Decimal.Parse(dbReader1("tb1_J0019"))).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(dbReader1("tb1_J0019"))).ToString("000000000000"))      ' ②-9 指定更新件数              
 					'6:市町
 					JISYFDW(48, OUTCNT) = If(LenB(dJ0001b1) < 10, dJ0001b1 & "".PadLeft(10 - LenB(dJ0001b1)), dJ0001b1)          ' ①保険者名       
-					' A slot left Nothing by a NULL column or an empty divisional result makes
-					' this expression throw. The Catch then fails the whole call, and records
-					' already appended stay in JISYFDW.
+					' A slot not filled because of a NULL column or an empty divisional result is
+					' still "0" and is written as zero.
 					JISYFDW(86, OUTCNT) = If(dJ0002b1 >= 0, "0" & Math.Abs(Decimal.Parse(dJ0002b1)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(dJ0002b1)).ToString("000000000000"))      ' ②-1 支払件数                  
 					JISYFDW(87, OUTCNT) = If(dJ0003b1 >= 0, "0" & Math.Abs(Decimal.Parse(dJ0003b1)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(dJ0003b1)).ToString("000000000000"))      ' ②-2 査定件数                  
 					JISYFDW(88, OUTCNT) = If(dJ0004b1 >= 0, "0" & Math.Abs(Decimal.Parse(dJ0004b1)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(dJ0004b1)).ToString("000000000000"))      ' ②-3 過誤件数                  

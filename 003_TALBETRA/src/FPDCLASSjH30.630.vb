@@ -287,8 +287,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' Fields 48 and 86 to 94 mirror fields 47 and 77 to 85, using the DIV 9 row.
                     JISYFDW(48, OUTCNT) = If(LenB(tJ0001) < 10, tJ0001 & New String(" "c, 10 - LenB(tJ0001)), tJ0001)
-                    ' Each value here must be present: an entry left Nothing makes Decimal.Parse
-                    ' throw, which ends the whole run through the Catch.
+                    ' An entry not filled is still "0" here and is written as zero.
                     JISYFDW(86, OUTCNT) = If(tJ0011 >= 0, "0" & Math.Abs(Decimal.Parse(tJ0011)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(tJ0011)).ToString("000000000000"))
                     JISYFDW(87, OUTCNT) = If(tJ0012 >= 0, "0" & Math.Abs(Decimal.Parse(tJ0012)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(tJ0012)).ToString("000000000000"))
                     JISYFDW(88, OUTCNT) = If(tJ0013 >= 0, "0" & Math.Abs(Decimal.Parse(tJ0013)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(tJ0013)).ToString("000000000000"))

@@ -235,8 +235,7 @@ Partial Public Class FPDCLASSjH30
                     ' whole number. For example, 1234 gives "0000000001234" and -1234 gives
                     ' "-000000001234". Values of 13 or more digits lengthen the field rather than
                     ' being cut. If the detail row is missing or a column is NULL, the value stays
-                    ' Nothing, the comparison treats it as 0 and Decimal.Parse throws, so the
-                    ' method fails.
+                    ' "0" and is written as zero.
                     JISYFDW(86, OUTCNT) = If(wc2_J3002 >= 0, "0" & Math.Abs(Decimal.Parse(wc2_J3002)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(wc2_J3002)).ToString("000000000000"))
                     JISYFDW(87, OUTCNT) = If(wc3_J3002 >= 0, "0" & Math.Abs(Decimal.Parse(wc3_J3002)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(wc3_J3002)).ToString("000000000000"))
                     JISYFDW(88, OUTCNT) = If(wc4_J3002 >= 0, "0" & Math.Abs(Decimal.Parse(wc4_J3002)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(wc4_J3002)).ToString("000000000000"))

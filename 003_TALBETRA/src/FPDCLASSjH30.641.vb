@@ -269,7 +269,7 @@ Partial Public Class FPDCLASSjH30
                     ' This is the run date, not a data date, so the same input gives different
                     ' output on different days.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                                                                  '作成年月日
-                    ' The 保険者マスタ DIV is read by HCD. A result Val cannot read as a number
+                    ' The 保険者マスタ DIV is read by HCD and TCD. A result Val cannot read as a number
                     ' becomes "0", and a value of 10 or more keeps all its digits.
                     JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & MyOdrTB1("tb1_HCD") & " and TCD=" & MyOdrTB1("tb1_TCD"))).ToString("0")                '市町村コード
                     JISYFDW(6, OUTCNT) = Space(84)                                                                                      '予備
@@ -306,10 +306,8 @@ Partial Public Class FPDCLASSjH30
                                               t_PC)                                                                                     'ロットバン
                     ' Fields 86 to 94 hold J0011 to J0019 of DIV 11. Each later block of nine
                     ' moves on one DIV: 95 for DIV 12, 104 for DIV 13, 113 for DIV 14, 122 for
-                    ' DIV 15 and 131 for DIV 16, ending at 139. A variable left Nothing, from
-                    ' a null column or a missing DIV row, passes the ">= 0" test as zero.
-                    ' Decimal.Parse(Nothing) then throws, which ends the whole run in the
-                    ' Catch.
+                    ' DIV 15 and 131 for DIV 16, ending at 139. An amount not filled, from a null
+                    ' column or a missing DIV row, is still "0" and is written as zero.
                     JISYFDW(86, OUTCNT) = If(t_P1 >= 0, "0" & Math.Abs(Decimal.Parse(t_P1)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(t_P1)).ToString("000000000000"))                                                           '療養の給付（件数）
                     JISYFDW(87, OUTCNT) = If(t_P2 >= 0, "0" & Math.Abs(Decimal.Parse(t_P2)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(t_P2)).ToString("000000000000"))                                                           '療養の給付（日数）
                     JISYFDW(88, OUTCNT) = If(t_P3 >= 0, "0" & Math.Abs(Decimal.Parse(t_P3)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(t_P3)).ToString("000000000000"))                                                           '療養の給付（金額）

@@ -180,8 +180,8 @@ Partial Public Class FPDCLASSjH30
                         End If
                     End If
 
-                    ' A missing companion row or a NULL field leaves Nothing here. The numeric
-                    ' conversions below then throw, so the whole call fails through the Catch.
+                    ' A missing companion row or a NULL field leaves the amounts at "0" here, and
+                    ' they are written as zero.
                     wk1 = DB_data_4(0)
                     wk2 = DB_data_4(1)
                     wk3 = DB_data_4(2)

@@ -421,9 +421,8 @@ Partial Public Class FPDCLASSjH30
                     ' amount block up by 8, so t6 ends at 53 and 125 to 132. The driving row's own
                     ' values sit at 47 and 77 to 84.
                     JISYFDW(48, OUTCNT) = If(LenB(sJ0001_30) < 10, sJ0001_30 + New String(" "c, (10 - LenB(sJ0001_30))), sJ0001_30)
-                    ' A slot left Nothing, from a NULL column or an empty join, cannot be parsed
-                    ' as a number, so this conversion throws and the Catch fails the whole call.
-                    ' Every amount of all six companion rows must therefore be non-NULL.
+                    ' An amount not filled, from a NULL column or an empty join, is still "0" and
+                    ' is written as zero.
                     JISYFDW(85, OUTCNT) = If(sJ0011_30 >= 0, "0" + Math.Abs(Decimal.Parse(sJ0011_30)).ToString("000000000000"), "-" + Math.Abs(Decimal.Parse(sJ0011_30)).ToString("000000000000"))
                     JISYFDW(86, OUTCNT) = If(sJ0012_30 >= 0, "0" + Math.Abs(Decimal.Parse(sJ0012_30)).ToString("000000000000"), "-" + Math.Abs(Decimal.Parse(sJ0012_30)).ToString("000000000000"))
                     JISYFDW(87, OUTCNT) = If(sJ0013_30 >= 0, "0" + Math.Abs(Decimal.Parse(sJ0013_30)).ToString("000000000000"), "-" + Math.Abs(Decimal.Parse(sJ0013_30)).ToString("000000000000"))

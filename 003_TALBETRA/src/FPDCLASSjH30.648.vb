@@ -341,9 +341,8 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(048, OUTCNT) = If(LenB(J0001(1)) < 10, J0001(1) & New String(" ", 10 - LenB(J0001(1))), J0001(1)) '19 ２  委託元都道府県名
 
                     ' From item 2 on, values come from the buffers filled from blocks t1..t6,
-                    ' while item 1 reads straight from the outer row. A Nothing left here by a
-                    ' missing row or NULL column makes this line throw, which ends the whole run
-                    ' through the Catch.
+                    ' while item 1 reads straight from the outer row. An amount from a
+                    ' missing row or NULL column is still "0" here and is written as zero.
                     JISYFDW(086, OUTCNT) = If(J0011(1) >= 0, "0", "-") & Math.Abs(Decimal.Parse(J0011(1))).ToString("000000000000") '20 （１）特定健診受診者数（法第19条第２項）
                     JISYFDW(087, OUTCNT) = If(J0012(1) >= 0, "0", "-") & Math.Abs(Decimal.Parse(J0012(1))).ToString("000000000000") '21 （１）数のうち表４－３の保険者番号５の健診を受診した者の数(法第19条第２項)（再掲）
                     JISYFDW(088, OUTCNT) = If(J0013(1) >= 0, "0", "-") & Math.Abs(Decimal.Parse(J0013(1))).ToString("000000000000") '22 （１）特定健診受診率（％）（法第18条第３項第１号）

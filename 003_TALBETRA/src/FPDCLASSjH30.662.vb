@@ -140,7 +140,7 @@ Partial Public Class FPDCLASSjH30
                     W_SQL += " FROM JISY08F31B As t1,JISY08F31B As t2,JISY08F31B As t3,JISY08F31B As t4,JISY08F31B As t5,JISY08F31B As t6"
                     ' All six aliases are the same table joined on year, TCD and HCD. If any one
                     ' of the six detail rows is missing, the join yields no row at all, and every
-                    ' strArray slot stays Nothing.
+                    ' strArray slot keeps its start value.
                     W_SQL += " WHERE t1.NENDO = t2.NENDO AND t1.TCD   = t2.TCD AND t1.HCD   = t2.HCD" &
                                  " AND t1.NENDO = t3.NENDO AND t1.TCD   = t3.TCD AND t1.HCD   = t3.HCD" &
                                  " AND t1.NENDO = t4.NENDO AND t1.TCD   = t4.TCD AND t1.HCD   = t4.HCD" &
@@ -165,8 +165,7 @@ Partial Public Class FPDCLASSjH30
                     ' Only the first joined row is used. Duplicate detail rows for one division
                     ' would multiply the join, and the extra rows are ignored.
                     If rs2.HasRows AndAlso rs2.Read() Then
-                        ' A NULL column leaves its slot as Nothing. The formatting below depends
-                        ' on that.
+                        ' A NULL column leaves its slot at its start value ("0" for the amounts).
                         If IsDBNull(rs2("t1_J0001")) = False Then strArray(0) = rs2("t1_J0001")
 
                         If IsDBNull(rs2("t1_J0011")) = False Then strArray(1) = rs2("t1_J0011")
@@ -347,16 +346,13 @@ Partial Public Class FPDCLASSjH30
                     'ﾚｺｰﾄﾞ01	
                     JISYFDW(48, OUTCNT) = If(modString.LenB(F5_J0001_1) < 10, F5_J0001_1 & New String(" ", 10 - modString.LenB(F5_J0001_1)), F5_J0001_1)     '健診・保健指導提供ＩＤ
                     ' Detail n fills fields 85+(n−1)*8 to 92+(n−1)*8; detail 3, for example, uses
-                    ' 101 to 108. A detail value left as Nothing still passes the >= 0 test,
-                    ' because VB converts it to 0. Decimal.Parse(Nothing) then throws, which
-                    ' aborts the whole run.
+                    ' 101 to 108. A detail value not filled is still "0" and is written as zero.
                     JISYFDW(85, OUTCNT) = If(F5_J0011_1 >= 0, "0" & Math.Abs(Decimal.Parse(F5_J0011_1)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(F5_J0011_1)).ToString("000000000000"))              '人
                     JISYFDW(86, OUTCNT) = If(F5_J0012_1 >= 0, "0" & Math.Abs(Decimal.Parse(F5_J0012_1)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(F5_J0012_1)).ToString("000000000000"))              '人
                     JISYFDW(87, OUTCNT) = If(F5_J0013_1 >= 0, "0" & Math.Abs(Decimal.Parse(F5_J0013_1)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(F5_J0013_1)).ToString("000000000000"))              '人
                     JISYFDW(88, OUTCNT) = If(F5_J0014_1 >= 0, "0" & Math.Abs(Decimal.Parse(F5_J0014_1)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(F5_J0014_1)).ToString("000000000000"))              '人
                     JISYFDW(89, OUTCNT) = If(F5_J0015_1 >= 0, "0" & Math.Abs(Decimal.Parse(F5_J0015_1)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(F5_J0015_1)).ToString("000000000000"))              '人
-                    ' This field is the exception: a Nothing J0017 is multiplied as 0, so the
-                    ' field is written as zero instead of throwing.
+                    ' J0017 is multiplied by 100000 before Decimal.Parse.
                     JISYFDW(90, OUTCNT) = If(F5_J0017_1 >= 0, "0" & Math.Abs(Decimal.Parse(CStr(F5_J0017_1 * 100000))).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(CStr(F5_J0017_1 * 100000))).ToString("000000000000"))
                     JISYFDW(91, OUTCNT) = If(F5_J0018_1 >= 0, "0" & Math.Abs(Decimal.Parse(F5_J0018_1)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(F5_J0018_1)).ToString("000000000000"))              '円
                     JISYFDW(92, OUTCNT) = If(F5_J0019_1 >= 0, "0" & Math.Abs(Decimal.Parse(F5_J0019_1)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(F5_J0019_1)).ToString("000000000000"))              '円

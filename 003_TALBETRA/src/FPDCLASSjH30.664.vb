@@ -186,9 +186,8 @@ Partial Public Class FPDCLASSjH30
 
                 ' Only the first row is read. The six-way join is an inner join. If any of DIV 29
                 ' to 34 is missing for this year, prefecture and insurer, no row comes back and
-                ' every BUF1 slot stays Nothing. A NULL column leaves its own slot Nothing in the
-                ' same way. Decimal.Parse below then throws on Nothing, so one such insurer ends
-                ' the whole extraction through the Catch.
+                ' every BUF1 amount slot stays "0". A NULL column leaves its own slot at "0" in
+                ' the same way, and such an amount is written as zero.
                 If rs_tb1_2.HasRows = True AndAlso rs_tb1_2.Read() Then
 
                     If IsDBNull(rs_tb1_2.Item("t1_J0001")) = False Then

@@ -206,8 +206,8 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(48, OUTCNT) = If(LenB(i0001) < 10, i0001 & StrDup(10 - LenB(i0001), " "), i0001)                        '110-119桁 リース契約番号
                     '------ ﾚｺｰﾄ　番号 4
                     JISYFDW(86, OUTCNT) = If(i0011 >= 0, "0" & Math.Abs(Decimal.Parse(i0011)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(i0011)).ToString("000000000000"))                       '211-222桁  リース料
-                    ' If the DIV=18 query found no row, these values stay Nothing. Decimal.Parse
-                    ' then throws and the run ends through the Catch.
+                    ' If the DIV=18 query found no row, these values stay "0" and are written as
+                    ' zero.
                     JISYFDW(87, OUTCNT) = If(i0012 >= 0, "0" & Math.Abs(Decimal.Parse(i0012)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(i0012)).ToString("000000000000"))                       '223-234桁  負担金
                     JISYFDW(88, OUTCNT) = If(i0013 >= 0, "0" & Math.Abs(Decimal.Parse(i0013)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(i0013)).ToString("000000000000"))                       '235-246桁  その他(人件費)
                     JISYFDW(89, OUTCNT) = If(i0014 >= 0, "0" & Math.Abs(Decimal.Parse(i0014)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(i0014)).ToString("000000000000"))                       '247-258桁  その他(管理費)

@@ -178,7 +178,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' Only the first row is read. If a DIV occurs more than once for the key, the
                     ' join multiplies rows and the extra rows are ignored. With no row or a NULL
-                    ' column, the slot stays Nothing.
+                    ' column, the slot keeps its start value ("0" for the amounts).
                     If dr.HasRows = True AndAlso dr.Read() Then
                         If IsDBNull(dr!t1_J0001) = False Then _STR(0) = dr!t1_J0001
                         If IsDBNull(dr!t1_J0011) = False Then _STR(1) = dr!t1_J0011
@@ -350,9 +350,8 @@ Partial Public Class FPDCLASSjH30
 
                     JISYFDW(48, OUTCNT) = If(LenB(J0001_1) < 10, J0001_1 & Space(10 - LenB(J0001_1)), J0001_1)
                     ' Section k fills fields 85+(k-1)*8 to 92+(k-1)*8, so section 1 is 85 to 92
-                    ' and section 6 is 125 to 132. A slot left Nothing passes the >= test as zero,
-                    ' but Decimal.Parse throws on it, so a missing section row or a NULL amount
-                    ' ends the export.
+                    ' and section 6 is 125 to 132. A missing section row or a NULL amount leaves
+                    ' the slot at "0", written as zero.
                     JISYFDW(85, OUTCNT) = If(J0011_1 >= 0, "0" & Math.Abs(Decimal.Parse(J0011_1)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(J0011_1)).ToString("000000000000"))
                     JISYFDW(86, OUTCNT) = If(J0012_1 >= 0, "0" & Math.Abs(Decimal.Parse(J0012_1)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(J0012_1)).ToString("000000000000"))
                     JISYFDW(87, OUTCNT) = If(J0013_1 >= 0, "0" & Math.Abs(Decimal.Parse(J0013_1)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(J0013_1)).ToString("000000000000"))

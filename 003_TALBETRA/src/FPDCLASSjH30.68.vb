@@ -18,9 +18,8 @@ Partial Public Class FPDCLASSjH30
 
             Dim ReadRecord() As String = Nothing
             Dim ReadLine As String = ""
-            ' Code page 932 is Shift-JIS. The Substring offsets below count decoded characters,
-            ' not bytes, so they match the file layout only while every character before a field
-            ' is single-byte.
+            ' Code page 932 is Shift-JIS. The layout is in bytes; DJIY0701FAL pads the name field so
+            ' that the Substring positions below, which count characters, match it.
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
             ' The whole file is read into one string and the reader is closed before any parsing,
             ' so the rest of the method works on that string alone.

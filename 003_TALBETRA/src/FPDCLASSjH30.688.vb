@@ -242,9 +242,7 @@ Partial Public Class FPDCLASSjH30
                     'Update 2016/08/23
                     JISYFDW(48, OUTCNT) = If(LenB(x1) < 10, x1 & New String(Chr(32), 10 - LenB(x1)), x1)
 
-                    ' A value left Nothing earlier passes the >= 0 test as 0 but reaches
-                    ' Decimal.Parse as Nothing, which throws. The row is then lost through the
-                    ' Catch below.
+                    ' A value not filled earlier is still "0" and is written as zero.
                     JISYFDW(86, OUTCNT) = If(x2 >= 0, "0" & Math.Abs(Decimal.Parse(x2)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(x2)).ToString("000000000000")) ' kaigo_n
                     JISYFDW(87, OUTCNT) = If(x3 >= 0, "0" & Math.Abs(Decimal.Parse(x3)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(x3)).ToString("000000000000")) ' kaigo_t
                     JISYFDW(88, OUTCNT) = If(x4 >= 0, "0" & Math.Abs(Decimal.Parse(x4)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(x4)).ToString("000000000000")) ' kairyo_n

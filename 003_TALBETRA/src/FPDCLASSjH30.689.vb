@@ -99,7 +99,7 @@ Partial Public Class FPDCLASSjH30
                     ' The sums evaluate to DIV 11 through 16, so t1 to t6 are the six category
                     ' rows sharing the header's year, prefecture and insurer. All six are
                     ' inner-joined: if any one of them is missing, the query returns no row and
-                    ' every Jl slot stays Nothing.
+                    ' every Jl slot keeps its start value.
                     csqla = csqla + " AND t1.DIV=01+10 AND t2.DIV=02+10 AND t3.DIV=03+10 AND t4.DIV=04+10 AND t5.DIV=05+10 AND t6.DIV=06+10"
 
                     'DB処理　2020/11/17
@@ -475,10 +475,7 @@ Partial Public Class FPDCLASSjH30
                     ' numbers start at 86 + 9 × (k − 1). Category 3, for example, fills 50 and 104
                     ' to 112. The header row itself uses 47 and 77 to 85.
                     JISYFDW(48, OUTCNT) = If(LenB(a2) < 10, a2 & Space(10 - LenB(a2)), a2)
-                    ' Every category value must be present. A Nothing slot converts to 0 in CDbl
-                    ' but makes Decimal.Parse throw, and the Catch below rethrows that failure.
-                    ' OUTCNT has already been raised and this record is left partly filled when
-                    ' that happens, and the whole extraction stops.
+                    ' A category value not filled is still "0" and is written as zero.
                     JISYFDW(86, OUTCNT) = If(CDbl(a1) >= 0, "0" & Decimal.Parse(a1).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(a1)).ToString("000000000000"))
                     JISYFDW(87, OUTCNT) = If(CDbl(a0) >= 0, "0" & Decimal.Parse(a0).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(a0)).ToString("000000000000"))
                     JISYFDW(88, OUTCNT) = If(CDbl(a3) >= 0, "0" & Decimal.Parse(a3).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(a3)).ToString("000000000000"))

@@ -20,8 +20,8 @@ Partial Public Class FPDCLASSjH30
             Dim rStr() As String = Nothing
             Dim rStr2 As String = ""
             Dim sr As System.IO.StreamReader
-            ' Code page 932 is Shift-JIS. The Substring offsets below count decoded characters,
-            ' not bytes.
+            ' Code page 932 is Shift-JIS. The layout is in bytes; DJIY0701FAL pads the name field so
+            ' that the Substring positions below, which count characters, match it.
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
             sr = New System.IO.StreamReader(gFILE, enc)
             Dim text As String = sr.ReadToEnd
@@ -189,7 +189,7 @@ Partial Public Class FPDCLASSjH30
             Dim rStr() As String = Nothing
             Dim rStr2 As String = ""
             Dim sr As System.IO.StreamReader
-            ' Shift-JIS decoding. The offsets count characters, not bytes.
+            ' Shift-JIS decoding. DJIY0701FAL makes the character offsets match the byte layout.
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
             sr = New System.IO.StreamReader(gFILE, enc)
             Dim text As String = sr.ReadToEnd

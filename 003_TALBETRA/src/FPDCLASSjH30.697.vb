@@ -187,7 +187,7 @@ Partial Public Class FPDCLASSjH30
                     sql1 = sql1 & " FROM JISY08F41A As t1,JISY08F41A As t2,JISY08F41A As t3,JISY08F41A As t4,JISY08F41A As t5,JISY08F41A As t6"
                     ' This is an inner join on NENDO, TCD and HCD, so all six DIV rows must exist
                     ' for the insurer and year. If any one is missing, no row comes back and every
-                    ' J_DW slot stays Nothing. TCD and HCD go in unquoted, straight from the
+                    ' J_DW slot keeps its start value. TCD and HCD go in unquoted, straight from the
                     ' header row.
                     sql1 = sql1 & " WHERE " _
                         & "t1.NENDO = t2.NENDO " _
@@ -473,9 +473,8 @@ Partial Public Class FPDCLASSjH30
                     ' J0016 then starts again at index 1. For example, J0102z is J_DW(42), which
                     ' is t5 (DIV 6) column J0012.
                     Dim J0001 As String = J_DW(0)      '収入      前年度決算済入額
-                    ' Every local below except J0301 reaches Decimal.Parse or LenB. A slot left
-                    ' Nothing because a DIV row or column was missing makes Decimal.Parse throw,
-                    ' and the whole call then fails with the wrapped message.
+                    ' Every local below except J0301 reaches Decimal.Parse or LenB. An amount slot
+                    ' not filled because a DIV row or column was missing is written as zero.
                     Dim J0011 As String = J_DW(10)      '収入      国庫補助金
                     Dim J0012 As String = J_DW(20)      '収入      助成金
                     Dim J0013 As String = J_DW(30)      '収入      諸負担金

@@ -141,7 +141,7 @@ Partial Public Class FPDCLASSjH30
 
                         ' w任意入力主保険者名 is element 0 of the REC=03 array, the same value written to
                         ' J200109. Below it is split and looked up exactly like the other codes,
-                        ' so when it is not blank it needs at least six characters.
+                        ' so a non-blank one shorter than six characters gives shorter or empty parts.
                         Dim w任意入力主保険者名 As String = w小分類2001(0)        '任意入力主保険者名
                         ' The REC=04 array feeds J2201 to J2218 from indexes 0 to 9, so it needs
                         ' at least ten entries.

@@ -254,7 +254,7 @@ Partial Public Class FPDCLASSjH30
                     '事業所台帳（F2）
                     JISYFDW(48, OUTCNT) = If(LenB(vF5) < 10, vF5 & New String(" ", 10 - LenB(vF5)), vF5)
                     ' When no second-table row was found, or the column was null, the value is
-                    ' Nothing. Decimal.Parse then throws, and the Catch aborts the whole run.
+                    ' "0" and is written as zero.
                     JISYFDW(85, OUTCNT) = If((vF6 >= 0), "0" & Math.Abs(Decimal.Parse(vF6)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(vF6)).ToString("000000000000"))
                     JISYFDW(86, OUTCNT) = If((vF7 >= 0), "0" & Math.Abs(Decimal.Parse(vF7)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(vF7)).ToString("000000000000"))
 

@@ -202,10 +202,9 @@ Partial Public Class FPDCLASSjH30
                         ' Only the first returned row is read. Any further matching rows are
                         ' ignored.
                         rs0.Read()
-                        ' A NULL column leaves its slot Nothing, just as a missing row does. For
-                        ' the J0011 to J0015, J0018 and J0019 slots this makes Decimal.Parse
-                        ' throw. The J0017 slots become 0 when multiplied by 100000, so they do
-                        ' not throw.
+                        ' A NULL column leaves its slot at its start value, just as a missing row
+                        ' does: "0" for the J0011 to J0015, J0018 and J0019 slots. The J0017 slots
+                        ' stay Nothing and become 0 when multiplied by 100000.
                         If IsDBNull(rs0.Item("t1_J0001")) = False Then S1(0) = rs0.Item("t1_J0001") '療養給付費等
                         If IsDBNull(rs0.Item("t1_J0011")) = False Then S1(1) = rs0.Item("t1_J0011")
                         If IsDBNull(rs0.Item("t1_J0012")) = False Then S1(2) = rs0.Item("t1_J0012")

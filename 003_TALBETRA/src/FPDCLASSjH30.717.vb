@@ -195,7 +195,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' All six aliases are tied to the same NENDO, TCD and HCD. This is an inner
                     ' join, so if any one of the DIV 2 to DIV 7 rows is absent for the key, no row
-                    ' comes back and every slot of wValueoh stays Nothing.
+                    ' comes back and every slot of wValueoh keeps its start value.
                     MySQL2 = MySQL2 & " WHERE " &
                         "t1.NENDO = t2.NENDO AND " &
                         "t1.TCD   = t2.TCD AND " &
@@ -304,7 +304,7 @@ Partial Public Class FPDCLASSjH30
                     ' Only the first row is read; if a DIV holds more than one row for the key,
                     ' the join multiplies rows and the rest are ignored. The layout is set*10 +
                     ' column: slots 0-9 are t1, 10-19 t2, up to 50-59 for t6, each in the order
-                    ' J0001, J0011 to J0019. A NULL column leaves its slot as Nothing, not zero.
+                    ' J0001, J0011 to J0019. A NULL column leaves its slot at its start value.
                     If RS2.HasRows AndAlso RS2.Read() Then
 
                         If Not IsDBNull(RS2.Item("t1_J0001")) Then
@@ -656,9 +656,8 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(85, OUTCNT) = If(RS1.Item("tb1_J0019") >= 0, "0" + Math.Abs(Decimal.Parse(RS1.Item("tb1_J0019"))).ToString("000000000000"), "-" + Math.Abs(Decimal.Parse(RS1.Item("tb1_J0019"))).ToString("000000000000")) 'J0019
 
                     JISYFDW(48, OUTCNT) = If(LenB(wJ0001) < 10, wJ0001 + New String(" ", 10 - LenB(wJ0001)), wJ0001) 'J0021
-                    ' Decimal.Parse does not accept Nothing, so a NULL column or a missing DIV 2-7
-                    ' row that reaches an unscaled field throws here and ends the whole run in the
-                    ' Catch below.
+                    ' A NULL column or a missing DIV 2-7 row leaves an unscaled field at "0",
+                    ' written as zero.
                     JISYFDW(86, OUTCNT) = If(CDbl(wJ0011) >= 0, "0" + Math.Abs(Decimal.Parse(wJ0011)).ToString("000000000000"), "-" + Math.Abs(Decimal.Parse(wJ0011)).ToString("000000000000")) 'J0031
                     JISYFDW(87, OUTCNT) = If(CDbl(wJ0012) >= 0, "0" + Math.Abs(Decimal.Parse(wJ0012)).ToString("000000000000"), "-" + Math.Abs(Decimal.Parse(wJ0012)).ToString("000000000000")) 'J0032
                     JISYFDW(88, OUTCNT) = If(CDbl(wJ0013) >= 0, "0" + Math.Abs(Decimal.Parse(wJ0013)).ToString("000000000000"), "-" + Math.Abs(Decimal.Parse(wJ0013)).ToString("000000000000")) 'J0033

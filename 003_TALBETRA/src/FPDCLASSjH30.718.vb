@@ -307,8 +307,8 @@ Partial Public Class FPDCLASSjH30
                         JISYFDW(48, OUTCNT) = strJ0001
                     End If
 
-                    ' Comparison values come from the DIV=9 query. Decimal.Parse does not accept
-                    ' Nothing, so a missing row or NULL column there makes the whole call throw.
+                    ' Comparison values come from the DIV=9 query. A missing row or NULL column
+                    ' there leaves "0", written as zero.
                     JISYFDW(86, OUTCNT) = If(CDbl(strJ0011) >= 0, "0", "-") & Math.Abs(Decimal.Parse(strJ0011)).ToString("000000000000")
                     JISYFDW(87, OUTCNT) = If(CDbl(strJ0012) >= 0, "0", "-") & Math.Abs(Decimal.Parse(strJ0012)).ToString("000000000000")
                     JISYFDW(88, OUTCNT) = If(CDbl(strJ0013) >= 0, "0", "-") & Math.Abs(Decimal.Parse(strJ0013)).ToString("000000000000")
@@ -321,7 +321,7 @@ Partial Public Class FPDCLASSjH30
 
 
                     ' Supplementary values behave the same way: a missing JISY09F12 row or NULL
-                    ' column makes Decimal.Parse throw.
+                    ' column leaves "0".
                     JISYFDW(95, OUTCNT) = If(CDbl(strJ1501) >= 0, "0", "-") & Math.Abs(Decimal.Parse(strJ1501)).ToString("000000000000")
                     JISYFDW(96, OUTCNT) = If(CDbl(strJ1502) >= 0, "0", "-") & Math.Abs(Decimal.Parse(strJ1502)).ToString("000000000000")
                     JISYFDW(97, OUTCNT) = If(CDbl(strJ1503) >= 0, "0", "-") & Math.Abs(Decimal.Parse(strJ1503)).ToString("000000000000")

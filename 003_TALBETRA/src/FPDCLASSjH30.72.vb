@@ -70,7 +70,7 @@ Partial Public Class FPDCLASSjH30
                 JISYFDW2(3, ix2 + iX1) = WORK0.Substring(7, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")
                 JISYFDW2(4, ix2 + iX1) = WORK0.Substring(9, 6).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")
                 JISYFDW2(5, ix2 + iX1) = WORK0.Substring(15, 1).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")
-                ' Substring offsets count characters of the decoded string, not bytes of the file.
+                ' DJIY0701FAL pads the name field, so the character offsets match the byte layout.
                 ' The last field ends at 956 + 13 = 969, so a shorter line throws. The Catch turns
                 ' that into False, but the array has already been resized and earlier rows
                 ' written.

@@ -100,7 +100,7 @@ Partial Public Class FPDCLASSjH30
                                & "t6.J0001 As t6_J0001,t6.J0011 As t6_J0011,t6.J0012 As t6_J0012,t6.J0013 As t6_J0013,t6.J0014 As t6_J0014,t6.J0015 As t6_J0015,t6.J0017 As t6_J0017,t6.J0018 As t6_J0018,t6.J0019 As t6_J0019"
                     ' The same table is joined six times, once per breakdown DIV, on NENDO, TCD
                     ' and HCD. It is an inner join, so if any one of the six rows is missing, no
-                    ' row comes back and every jData slot stays Nothing.
+                    ' row comes back and every jData slot keeps its start value.
                     jSqlWhere &= " FROM JISY09F11 As t1,JISY09F11 As t2,JISY09F11 As t3,JISY09F11 As t4,JISY09F11 As t5,JISY09F11 As t6"
                     ' TCD and HCD from the outer row are pasted in unquoted, as their default
                     ' text.
@@ -128,7 +128,7 @@ Partial Public Class FPDCLASSjH30
                     ' ignored.
                     If jODR2.HasRows AndAlso jODR2.Read() Then
                         ' Assigning DBNull to a String would throw, so a null column leaves its
-                        ' slot Nothing instead.
+                        ' slot at its start value ("0" for the amounts) instead.
                         If Not IsDBNull(jODR2("t1_J0001")) Then jData(0) = jODR2("t1_J0001")
                         If Not IsDBNull(jODR2("t1_J0011")) Then jData(1) = jODR2("t1_J0011")
                         If Not IsDBNull(jODR2("t1_J0012")) Then jData(2) = jODR2("t1_J0012")
@@ -323,8 +323,8 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(85, OUTCNT) = If(CDbl(g1) >= 0, "0" & Math.Abs(Decimal.Parse(g1)).ToString("000000000000"), _
                                                              "-" & Math.Abs(Decimal.Parse(g1)).ToString("000000000000"))           ' 76	国保被保険者数
                     ' Breakdown values arrive as strings: CDbl decides the sign and Decimal.Parse
-                    ' gives the digits. A slot left Nothing, from a missing breakdown row or a
-                    ' null column, makes this conversion throw and ends the whole run.
+                    ' gives the digits. A slot not filled, from a missing breakdown row or a null
+                    ' column, is still "0" and is written as zero.
                     JISYFDW(86, OUTCNT) = If(CDbl(a1) >= 0, "0" & Math.Abs(Decimal.Parse(a1)).ToString("000000000000"), _
                                                              "-" & Math.Abs(Decimal.Parse(a1)).ToString("000000000000"))           ' 77	国保一般被保険者数
                     JISYFDW(87, OUTCNT) = If(CDbl(d1) >= 0, "0" & Math.Abs(Decimal.Parse(d1)).ToString("000000000000"), _

@@ -471,9 +471,8 @@ Partial Public Class FPDCLASSjH30
                     ' measured by LenB. A value already 10 or longer is kept whole, not cut.
                     JISYFDW(48, OUTCNT) = If(LenB(w_JioJ0001(0)) < 10, w_JioJ0001(0) & New String(" ", (10 - LenB(w_JioJ0001(0)))), w_JioJ0001(0))
 
-                    ' A monthly value that is still Nothing, because there is no month row or the
-                    ' column is NULL, reaches CDbl and Decimal.Parse as Nothing and throws. The
-                    ' call then leaves through the Catch, and no later insurers are written.
+                    ' A monthly value from a missing month row or a NULL column is still "0" and is
+                    ' written as zero.
                     JISYFDW(85, OUTCNT) = If(CDbl(w_JioJ0011(0)) >= 0, "0" & Math.Abs(Decimal.Parse(w_JioJ0011(0))).ToString("000000000000") _
                     , "-" & Math.Abs(Decimal.Parse(w_JioJ0011(0))).ToString("000000000000"))
                     JISYFDW(86, OUTCNT) = If(CDbl(w_JioJ0012(0)) >= 0, "0" & Math.Abs(Decimal.Parse(w_JioJ0012(0))).ToString("000000000000") _

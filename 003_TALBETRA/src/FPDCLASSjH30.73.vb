@@ -39,8 +39,7 @@ Partial Public Class FPDCLASSjH30
             ' line. A final CRLF leaves an empty last element, which this count skips.
             For iRecord = 0 To vntRecord.Length - 1
                 If vntRecord(iRecord) <> "" Then
-                    ' Offsets count characters of the decoded text, not bytes of the file, so one
-                    ' kanji counts as one position. A non-empty line shorter than 9 characters
+                    ' A non-empty line shorter than 9 characters
                     ' throws here, and the call returns False before the table has been touched.
                     vntFNO = vntRecord(iRecord).Substring(7, 2)
                     If vntFNO = "01" Then

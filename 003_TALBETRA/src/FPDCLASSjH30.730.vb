@@ -94,8 +94,8 @@ Partial Public Class FPDCLASSjH30
                     strSQL2 = strSQL2 & "SELECT" &
                     " t1.J0001 As t1_J0001,t1.J0011 As t1_J0011,t1.J0012 As t1_J0012,t1.J0013 As t1_J0013,t1.J0014 As t1_J0014,t1.J0015 As t1_J0015,t1.J0016 As t1_J0016,t1.J0017 As t1_J0017,t1.J0018 As t1_J0018,t1.J0019 As t1_J0019,t2.J0001 As t2_J0001,t2.J0011 As t2_J0011,t2.J0012 As t2_J0012,t2.J0013 As t2_J0013,t2.J0014 As t2_J0014,t2.J0015 As t2_J0015,t2.J0016 As t2_J0016,t2.J0017 As t2_J0017,t2.J0018 As t2_J0018,t2.J0019 As t2_J0019,t3.J0001 As t3_J0001,t3.J0011 As t3_J0011,t3.J0012 As t3_J0012,t3.J0013 As t3_J0013,t3.J0014 As t3_J0014,t3.J0015 As t3_J0015,t3.J0016 As t3_J0016,t3.J0017 As t3_J0017,t3.J0018 As t3_J0018,t3.J0019 As t3_J0019,t4.J0001 As t4_J0001,t4.J0011 As t4_J0011,t4.J0012 As t4_J0012,t4.J0013 As t4_J0013,t4.J0014 As t4_J0014,t4.J0015 As t4_J0015,t4.J0016 As t4_J0016,t4.J0017 As t4_J0017,t4.J0018 As t4_J0018,t4.J0019 As t4_J0019,t5.J0001 As t5_J0001,t5.J0011 As t5_J0011,t5.J0012 As t5_J0012,t5.J0013 As t5_J0013,t5.J0014 As t5_J0014,t5.J0015 As t5_J0015,t5.J0016 As t5_J0016,t5.J0017 As t5_J0017,t5.J0018 As t5_J0018,t5.J0019 As t5_J0019,t6.J0001 As t6_J0001,t6.J0011 As t6_J0011,t6.J0012 As t6_J0012,t6.J0013 As t6_J0013,t6.J0014 As t6_J0014,t6.J0015 As t6_J0015,t6.J0016 As t6_J0016,t6.J0017 As t6_J0017,t6.J0018 As t6_J0018,t6.J0019 As t6_J0019"
                     ' The six aliases join on NENDO, TCD and HCD. If any one of the six category
-                    ' rows is missing, the join returns nothing and every slot of W_J0001 stays
-                    ' Nothing.
+                    ' rows is missing, the join returns nothing and every slot of W_J0001 keeps its
+                    ' start value.
                     strSQL2 = strSQL2 & " FROM JISY09F21 As t1,JISY09F21 As t2,JISY09F21 As t3,JISY09F21 As t4,JISY09F21 As t5,JISY09F21 As t6"
                     strSQL2 = strSQL2 & " WHERE" &
                     " t1.NENDO = t2.NENDO AND t1.TCD   = t2.TCD AND t1.HCD   = t2.HCD AND t1.NENDO = t3.NENDO AND t1.TCD   = t3.TCD AND t1.HCD   = t3.HCD AND t1.NENDO = t4.NENDO AND t1.TCD   = t4.TCD AND t1.HCD   = t4.HCD AND t1.NENDO = t5.NENDO AND t1.TCD   = t5.TCD AND t1.HCD   = t5.HCD AND t1.NENDO = t6.NENDO AND t1.TCD   = t6.TCD AND t1.HCD   = t6.HCD AND " &
@@ -310,9 +310,8 @@ Partial Public Class FPDCLASSjH30
                     ' nine. Category k starts at 86 + 9 × (k − 1), so category 2 starts at 95 and
                     ' category 6 at 131.
                     JISYFDW(48, OUTCNT) = If(LenB(H01101) < 10, H01101 & New String(" ", 10 - LenB(H01101)), H01101)
-                    ' Decimal.Parse throws on a Nothing value. A missing category row or NULL
-                    ' column therefore ends the run through the Catch, after this record's column
-                    ' has already been added.
+                    ' A missing category row or NULL column leaves the amount at "0", written as
+                    ' zero.
                     JISYFDW(86, OUTCNT) = If(H01121 >= 0, "0" & Math.Abs(Decimal.Parse(H01121)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(H01121)).ToString("000000000000"))
                     JISYFDW(87, OUTCNT) = If(H01131 >= 0, "0" & Math.Abs(Decimal.Parse(H01131)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(H01131)).ToString("000000000000"))
                     JISYFDW(88, OUTCNT) = If(H01141 >= 0, "0" & Math.Abs(Decimal.Parse(H01141)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(H01141)).ToString("000000000000"))

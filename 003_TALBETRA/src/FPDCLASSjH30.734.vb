@@ -208,8 +208,7 @@ Partial Public Class FPDCLASSjH30
                     ' Fields 85 to 92 repeat the layout of 77 to 84 for the DIV 54 row, with 90
                     ' scaled like 82. Fields 93 to 99 take JISY09F22.
                     JISYFDW(48, OUTCNT) = If(LenB(DSEC) < 10, DSEC & Space(10 - LenB(DSEC)), DSEC)
-                    ' If a supplementary value is Nothing, Decimal.Parse throws, and the whole
-                    ' call ends through the catch below.
+                    ' A supplementary value not filled is still "0" and is written as zero.
                     JISYFDW(85, OUTCNT) = If(FSEC >= 0, "0" & (Math.Abs(Decimal.Parse(FSEC)).ToString("000000000000")), "-" & (Math.Abs(Decimal.Parse(FSEC)).ToString("000000000000")))
                     JISYFDW(86, OUTCNT) = If(GSEC >= 0, "0" & (Math.Abs(Decimal.Parse(GSEC)).ToString("000000000000")), "-" & (Math.Abs(Decimal.Parse(GSEC)).ToString("000000000000")))
                     JISYFDW(87, OUTCNT) = If(HSEC >= 0, "0" & (Math.Abs(Decimal.Parse(HSEC)).ToString("000000000000")), "-" & (Math.Abs(Decimal.Parse(HSEC)).ToString("000000000000")))

@@ -95,7 +95,7 @@ Partial Public Class FPDCLASSjH30
                     strSQL1 = strSQL1 & " FROM JISY09F21B As t1,JISY09F21B As t2,JISY09F21B As t3,JISY09F21B As t4,JISY09F21B As t5,JISY09F21B As t6"
                     ' The six aliases are inner-joined on NENDO, TCD and HCD. A row comes back
                     ' only when all six DIV rows, 2 to 7, exist for this insurer and year. If any
-                    ' one is absent, every ARCODE1 slot stays Nothing. The year is formatted
+                    ' one is absent, every ARCODE1 slot keeps its start value. The year is formatted
                     ' yyyy/MM/dd so it matches the NENDO value of the outer row.
                     strSQL1 = strSQL1 & " WHERE t1.NENDO = t2.NENDO AND t1.TCD   = t2.TCD AND t1.HCD   = t2.HCD AND t1.NENDO = t3.NENDO AND t1.TCD   = t3.TCD AND t1.HCD   = t3.HCD AND t1.NENDO = t4.NENDO AND t1.TCD   = t4.TCD AND t1.HCD   = t4.HCD AND t1.NENDO = t5.NENDO AND t1.TCD   = t5.TCD AND t1.HCD   = t5.HCD AND t1.NENDO = t6.NENDO AND t1.TCD   = t6.TCD AND t1.HCD   = t6.HCD AND " &
                                       " t1.NENDO='" & s_開始年月日.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & dbReader("tb1_TCD") & " AND t1.HCD=" & dbReader("tb1_HCD")

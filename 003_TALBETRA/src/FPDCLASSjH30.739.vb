@@ -200,9 +200,8 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(83, OUTCNT) = If(cmd1("tb1_J0017") >= 0, "0" & Math.Abs(Decimal.Parse(cmd1("tb1_J0017") * 100000)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(cmd1("tb1_J0017") * 100000)).ToString("000000000000"))
                     JISYFDW(84, OUTCNT) = If(cmd1("tb1_J0018") >= 0, "0" & Math.Abs(Decimal.Parse(cmd1("tb1_J0018"))).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(cmd1("tb1_J0018"))).ToString("000000000000"))
                     JISYFDW(85, OUTCNT) = If(cmd1("tb1_J0019") >= 0, "0" & Math.Abs(Decimal.Parse(cmd1("tb1_J0019"))).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(cmd1("tb1_J0019"))).ToString("000000000000"))
-                    ' A missing detail row or a NULL column leaves these values as Nothing.
-                    ' Decimal.Parse throws on Nothing, which aborts the whole call through the
-                    ' Catch below.
+                    ' A missing detail row or a NULL column leaves these amounts at "0", written
+                    ' as zero.
                     JISYFDW(48, OUTCNT) = If(LenB(W221C1) < 10, W221C1 & New String(" "c, 10 - LenB(W221C1)), W221C1)
                     JISYFDW(86, OUTCNT) = If(W221C2 >= 0, "0" & Math.Abs(Decimal.Parse(W221C2)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(W221C2)).ToString("000000000000"))
                     JISYFDW(87, OUTCNT) = If(W221C3 >= 0, "0" & Math.Abs(Decimal.Parse(W221C3)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(W221C3)).ToString("000000000000"))

@@ -1,7 +1,7 @@
 Partial Public Class FPDCLASSjH30
     ''' <summary>
     ''' Returns True when the file holds no "04" records or at least one was stored. Returns False
-    ''' when the file is missing, any exception occurs, or the first line is empty.
+    ''' when the file is missing or any exception occurs.
     ''' </summary>
     Public Function DJIY0603204(ByVal gFILE As String) As Boolean
         DJIY0603204 = False
@@ -15,8 +15,8 @@ Partial Public Class FPDCLASSjH30
             Dim SAGYO_DATA() As String = Nothing
             Dim SAGYO_DATA_LINE As String = ""
 
-            ' Code page 932 is Shift-JIS. The Substring offsets below count decoded characters,
-            ' not bytes.
+            ' Code page 932 is Shift-JIS. The layout is in bytes; DJIY0701FAL pads the name field so
+            ' that the Substring positions below, which count characters, match it.
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
             Dim objReader As New System.IO.StreamReader(gFILE, enc)
             Dim DAT As String = objReader.ReadToEnd
@@ -133,8 +133,7 @@ Partial Public Class FPDCLASSjH30
                 End If
             Next
 
-            ' Still -1 only when the first line was empty. The function then returns False even
-            ' though the array has already grown.
+            ' YFDWNOW is at least 0 here, since at least one "04" record was counted and stored.
             If YFDWNOW >= 0 Then
                 DJIY0603204 = True
                 Exit Function

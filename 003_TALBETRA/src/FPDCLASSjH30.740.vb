@@ -474,10 +474,10 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(84, OUTCNT) = If(Rs("tb1_J0019") >= 0, "0" & Math.Abs(Decimal.Parse(Rs("tb1_J0019"))).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(Rs("tb1_J0019"))).ToString("000000000000")) '1109 J0019第1出力項目
 
                     JISYFDW(48, OUTCNT) = If(LenB(j00102) < 10, j00102 & New String(" ", 10 - LenB(j00102)), j00102) '201 J0001第2出力項目
-                    ' Each of these amounts comes from TBLGET and is Nothing when its column was
-                    ' NULL or the breakdown row was missing. A Nothing or non-numeric string here
-                    ' raises an exception in the comparison or in Decimal.Parse. That exception is
-                    ' rethrown as a failure of the whole run.
+                    ' Each of these amounts comes from TBLGET and is "0" when its column was NULL
+                    ' or the breakdown row was missing. A non-numeric string here raises an
+                    ' exception in the comparison or in Decimal.Parse. That exception is rethrown
+                    ' as a failure of the whole run.
                     JISYFDW(85, OUTCNT) = If(j00112 >= 0, "0" & Math.Abs(Decimal.Parse(j00112)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(j00112)).ToString("000000000000")) '1201 J0011第2出力項目
                     JISYFDW(86, OUTCNT) = If(j00122 >= 0, "0" & Math.Abs(Decimal.Parse(j00122)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(j00122)).ToString("000000000000")) '1202 J0012第2出力項目
                     JISYFDW(87, OUTCNT) = If(j00132 >= 0, "0" & Math.Abs(Decimal.Parse(j00132)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(j00132)).ToString("000000000000")) '1203 J0013第2出力項目

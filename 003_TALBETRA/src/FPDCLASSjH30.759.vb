@@ -114,7 +114,7 @@ Partial Public Class FPDCLASSjH30
                     ' The six aliases are the same table joined on fiscal year, prefecture and
                     ' insurer. A row comes back only when all six category rows exist for the
                     ' current RS1 row; if any one is missing, RS2 has no rows and every slot of
-                    ' wRsCnt stays Nothing.
+                    ' wRsCnt keeps its start value.
                     W_SELSQL2 = W_SELSQL2 & " WHERE t1.NENDO = t2.NENDO AND t1.TCD   = t2.TCD AND t1.HCD   = t2.HCD AND t1.NENDO = t3.NENDO AND t1.TCD   = t3.TCD AND t1.HCD   = t3.HCD AND t1.NENDO = t4.NENDO AND t1.TCD   = t4.TCD AND t1.HCD   = t4.HCD AND t1.NENDO = t5.NENDO AND t1.TCD   = t5.TCD AND t1.HCD   = t5.HCD AND t1.NENDO = t6.NENDO AND t1.TCD   = t6.TCD AND t1.HCD   = t6.HCD AND " &
                                          " t1.NENDO='" & WW_NENDO.ToString("yyyy/MM/dd") & "' AND " & "t1.TCD=" & RS1("tb1_TCD") & " AND " & "t1.HCD=" & RS1("tb1_HCD")
                     ' The database evaluates 01+28 through 06+28, so t1 through t6 select DIV 29
@@ -437,11 +437,10 @@ Partial Public Class FPDCLASSjH30
                     ' next eight. Block k therefore starts at 85 + 8 × (k − 1): t3 starts at 101
                     ' and t6 ends at 132.
                     JISYFDW(48, OUTCNT) = If(LenB(W_J0001_) < 10, W_J0001_ & Space(10 - LenB(W_J0001_)), W_J0001_)
-                    ' W_J0011_ and the other W_ values are Nothing when their column was NULL or
-                    ' the six-row query returned nothing. CDbl reads Nothing as 0, but
-                    ' Decimal.Parse throws on a null string, so the whole call fails through the
-                    ' Catch. The J0017 lines behave differently: multiplying by 100000 first turns
-                    ' Nothing into 0, which is then written as a zero field.
+                    ' W_J0011_ and the other W_ values are "0" when their column was NULL or the
+                    ' six-row query returned nothing, and are written as zero. The J0017 slots stay
+                    ' Nothing, and multiplying by 100000 first turns Nothing into 0, which is then
+                    ' written as a zero field.
                     JISYFDW(85, OUTCNT) = If(CDbl(W_J0011_) >= 0, "0" & Math.Abs(Decimal.Parse(W_J0011_)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(W_J0011_)).ToString("000000000000"))
                     JISYFDW(86, OUTCNT) = If(CDbl(W_J0012_) >= 0, "0" & Math.Abs(Decimal.Parse(W_J0012_)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(W_J0012_)).ToString("000000000000"))
                     JISYFDW(87, OUTCNT) = If(CDbl(W_J0013_) >= 0, "0" & Math.Abs(Decimal.Parse(W_J0013_)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(W_J0013_)).ToString("000000000000"))

@@ -95,7 +95,7 @@ Partial Public Class FPDCLASSjH30
                     w_strSQL = ""
                     ' This self-joins the same year, prefecture and insurer six times, one alias
                     ' per DIV 2 to 7 (01+1 through 06+1). A row comes back only when all six DIV
-                    ' rows exist. If any is missing, SEG stays all Nothing.
+                    ' rows exist. If any is missing, SEG keeps its start values.
                     w_strSQL += "SELECT t1.J0001 As t1_J0001,t1.J0011 As t1_J0011,t1.J0012 As t1_J0012,t1.J0013 As t1_J0013,t1.J0014 As t1_J0014,t1.J0015 As t1_J0015,t1.J0016 As t1_J0016,t1.J0017 As t1_J0017,t1.J0018 As t1_J0018,t1.J0019 As t1_J0019,t2.J0001 As t2_J0001,t2.J0011 As t2_J0011,t2.J0012 As t2_J0012,t2.J0013 As t2_J0013,t2.J0014 As t2_J0014,t2.J0015 As t2_J0015,t2.J0016 As t2_J0016,t2.J0017 As t2_J0017,t2.J0018 As t2_J0018,t2.J0019 As t2_J0019,t3.J0001 As t3_J0001,t3.J0011 As t3_J0011,t3.J0012 As t3_J0012,t3.J0013 As t3_J0013,t3.J0014 As t3_J0014,t3.J0015 As t3_J0015,t3.J0016 As t3_J0016,t3.J0017 As t3_J0017,t3.J0018 As t3_J0018,t3.J0019 As t3_J0019,t4.J0001 As t4_J0001,t4.J0011 As t4_J0011,t4.J0012 As t4_J0012,t4.J0013 As t4_J0013,t4.J0014 As t4_J0014,t4.J0015 As t4_J0015,t4.J0016 As t4_J0016,t4.J0017 As t4_J0017,t4.J0018 As t4_J0018,t4.J0019 As t4_J0019,t5.J0001 As t5_J0001,t5.J0011 As t5_J0011,t5.J0012 As t5_J0012,t5.J0013 As t5_J0013,t5.J0014 As t5_J0014,t5.J0015 As t5_J0015,t5.J0016 As t5_J0016,t5.J0017 As t5_J0017,t5.J0018 As t5_J0018,t5.J0019 As t5_J0019,t6.J0001 As t6_J0001,t6.J0011 As t6_J0011,t6.J0012 As t6_J0012,t6.J0013 As t6_J0013,t6.J0014 As t6_J0014,t6.J0015 As t6_J0015,t6.J0016 As t6_J0016,t6.J0017 As t6_J0017,t6.J0018 As t6_J0018,t6.J0019 As t6_J0019"
                     w_strSQL += " FROM JISY08F211 As t1,JISY08F211 As t2,JISY08F211 As t3,JISY08F211 As t4,JISY08F211 As t5,JISY08F211 As t6"
                     w_strSQL = w_strSQL & " WHERE t1.NENDO = t2.NENDO AND t1.TCD   = t2.TCD AND t1.HCD   = t2.HCD AND t1.NENDO = t3.NENDO AND t1.TCD   = t3.TCD AND t1.HCD   = t3.HCD AND t1.NENDO = t4.NENDO AND t1.TCD   = t4.TCD AND t1.HCD   = t4.HCD AND t1.NENDO = t5.NENDO AND t1.TCD   = t5.TCD AND t1.HCD   = t5.HCD AND t1.NENDO = t6.NENDO AND t1.TCD   = t6.TCD AND t1.HCD   = t6.HCD AND  t1.NENDO='" & tb1NENDO.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & myReader("tb1_TCD") & " AND t1.HCD=" & myReader("tb1_HCD")
@@ -324,9 +324,8 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(48, OUTCNT) = If(modString.LenB(SH00) < 10, SH00 & New String(" "c, 10 - modString.LenB(SH00)), SH00)
 
 
-                    ' Decimal.Parse reads the text itself, so an SH value left as Nothing (a null
-                    ' column, or no DIV 2 to 7 row) throws here and ends the whole run. The CDbl
-                    ' sign test alone would have read Nothing as 0.
+                    ' Decimal.Parse reads the text itself; an SH value not filled (a null column,
+                    ' or no DIV 2 to 7 row) is still "0" and is written as zero.
                     JISYFDW(86, OUTCNT) = If(CDbl(SH01) >= 0.0, "0" & Math.Abs(Decimal.Parse(SH01)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(SH01)).ToString("000000000000"))
                     JISYFDW(87, OUTCNT) = If(CDbl(SH12) >= 0.0, "0" & Math.Abs(Decimal.Parse(SH12)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(SH12)).ToString("000000000000"))
                     JISYFDW(88, OUTCNT) = If(CDbl(SH13) >= 0.0, "0" & Math.Abs(Decimal.Parse(SH13)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(SH13)).ToString("000000000000"))

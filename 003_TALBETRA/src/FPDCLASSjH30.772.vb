@@ -261,9 +261,8 @@ Partial Public Class FPDCLASSjH30
                     ' and so on through category 6 with 53 and 131 to 139. The eighth amount in
                     ' each block is the scaled J0017.
                     JISYFDW(48, OUTCNT) = If(LenB(t1) < 10, t1 & New String(" ", 10 - LenB(t1)), t1)
-                    ' A slot left Nothing by a missing category row or a NULL column cannot be
-                    ' formatted here. The resulting exception ends the whole export through the
-                    ' handler below.
+                    ' A slot not filled because of a missing category row or a NULL column is
+                    ' still "0" and is written as zero.
                     JISYFDW(86, OUTCNT) = If(t7 >= 0, "0" & Math.Abs(Decimal.Parse(t7)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(t7)).ToString("000000000000"))
                     JISYFDW(87, OUTCNT) = If(t13 >= 0, "0" & Math.Abs(Decimal.Parse(t13)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(t13)).ToString("000000000000"))
                     JISYFDW(88, OUTCNT) = If(t19 >= 0, "0" & Math.Abs(Decimal.Parse(t19)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(t19)).ToString("000000000000"))

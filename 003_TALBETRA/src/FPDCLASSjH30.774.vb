@@ -131,7 +131,7 @@ Partial Public Class FPDCLASSjH30
                         If (IsDBNull(READ_DR2("t1_J0001")) = False) Then A(0) = CStr(READ_DR2("t1_J0001"))
                         ' Slot numbering is (alias - 1) * 10 + position, where position is 0 for
                         ' J0001 and 1 to 9 for J0011 to J0019. For example, t3_J0017 lands in 2 *
-                        ' 10 + 7 = 27. A DBNull column leaves its slot as Nothing.
+                        ' 10 + 7 = 27. A DBNull column leaves its slot at its start value.
                         If (IsDBNull(READ_DR2("t1_J0011")) = False) Then A(1) = CStr(READ_DR2("t1_J0011"))
                         If (IsDBNull(READ_DR2("t1_J0012")) = False) Then A(2) = CStr(READ_DR2("t1_J0012"))
                         If (IsDBNull(READ_DR2("t1_J0013")) = False) Then A(3) = CStr(READ_DR2("t1_J0013"))
@@ -370,9 +370,8 @@ Partial Public Class FPDCLASSjH30
                         wJ0001_1 & New String(" ", 10 - LenB(wJ0001_1)),
                         wJ0001_1
                     )
-                    ' Every breakdown amount has to be present. CDbl turns Nothing into 0, but
-                    ' Decimal.Parse then receives Nothing and throws, and the Catch ends the whole
-                    ' export. This covers both a DBNull column and a missing breakdown row.
+                    ' A breakdown amount from a DBNull column or a missing breakdown row is still
+                    ' "0" and is written as zero.
                     JISYFDW(85, OUTCNT) = If(
                         CDbl(wJ0011_1) >= 0,
                         "0" & Math.Abs(Decimal.Parse(wJ0011_1)).ToString("000000000000"),

@@ -152,7 +152,7 @@ Partial Public Class FPDCLASSjH30
                     SQL2 = SQL2 & " WHERE "
                     ' The six aliases are inner-joined. If any one of DIV 29 to 34 is missing for
                     ' this year, prefecture and insurer, no row comes back at all and every slot
-                    ' of PDJPDJ stays Nothing.
+                    ' of PDJPDJ keeps its start value ("0" for the amounts).
                     SQL2 = SQL2 & "t1.NENDO = t2.NENDO AND t1.TCD   = t2.TCD AND t1.HCD   = t2.HCD AND "
                     SQL2 = SQL2 & "t1.NENDO = t3.NENDO AND t1.TCD   = t3.TCD AND t1.HCD   = t3.HCD AND "
                     SQL2 = SQL2 & "t1.NENDO = t4.NENDO AND t1.TCD   = t4.TCD AND t1.HCD   = t4.HCD AND "
@@ -374,9 +374,8 @@ Partial Public Class FPDCLASSjH30
 
                     ' PDJ1t1、PDJ1t2、PDJ1t3、PDJ1t4、PDJ1t5、PDJ1t6
                     JISYFDW(48, OUTCNT) = If(LenB(PDJ1t1) < 10, PDJ1t1 & Space(10 - LenB(PDJ1t1)), PDJ1t1)
-                    ' A slot left Nothing, because no joined row came back or a column was null,
-                    ' cannot be parsed as a number. One insurer without complete sub-division data
-                    ' therefore ends the whole call with the rethrown exception.
+                    ' A slot not filled, because no joined row came back or a column was null, is
+                    ' still "0" and is written as zero.
                     JISYFDW(85, OUTCNT) = If(PDJ2t1 >= 0, "0" & Math.Abs(Decimal.Parse(PDJ2t1)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(PDJ2t1)).ToString("000000000000"))
                     JISYFDW(86, OUTCNT) = If(PDJ3t1 >= 0, "0" & Math.Abs(Decimal.Parse(PDJ3t1)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(PDJ3t1)).ToString("000000000000"))
                     JISYFDW(87, OUTCNT) = If(PDJ4t1 >= 0, "0" & Math.Abs(Decimal.Parse(PDJ4t1)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(PDJ4t1)).ToString("000000000000"))

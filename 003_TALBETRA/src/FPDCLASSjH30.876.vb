@@ -326,7 +326,7 @@ Partial Public Class FPDCLASSjH30
                 writer.Close()
             End If
             ' OUTCNT = -1 means no row was buffered, and the file created above is removed.
-            ' Otherwise OUTCNT is added to JISCNT.
+            ' Otherwise OUTCNT + 1, the row count, is added to JISCNT.
             If OUTCNT = -1 And IO.File.Exists(pPATH) Then
                 IO.File.Delete(pPATH)
             Else

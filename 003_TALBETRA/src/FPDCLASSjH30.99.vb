@@ -27,7 +27,7 @@ Partial Public Class FPDCLASSjH30
                    (NENDO >= g開始年度) And (NENDO <= g終了年度) Then
                     Dim w都道府県番号 As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     Dim w都道府県内管理番号 As String = "00"
-                    ' Key layout is year + "000000" + prefecture number + raw HCD + "00". For
+                    ' Key layout is year + "000000" + prefecture number + HCD as three digits + "00". For
                     ' example, 2018, "13" and "101" give "20180000001310100". UPDATE finds rows by
                     ' this key, so changing the layout orphans existing rows and makes the code
                     ' insert duplicates.

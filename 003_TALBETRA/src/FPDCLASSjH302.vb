@@ -216,9 +216,8 @@ Partial Public Class FPDCLASSjH30
 
                         JISYFDW(48, OUTCNT) = If(LenB(c1_2150_0001) < 10,
                                                             c1_2150_0001 & New String(" ", 10 - LenB(c1_2150_0001)), c1_2150_0001)
-                        ' A slot left Nothing, from a missing companion row or a NULL column,
-                        ' reaches Decimal.Parse, which throws. The whole call then ends through
-                        ' the Catch.
+                        ' A slot not filled, from a missing companion row or a NULL column, is
+                        ' still "0" and is written as zero.
                         JISYFDW(86, OUTCNT) = If(c1_2150_0011 >= 0, "0" & Math.Abs(Decimal.Parse(c1_2150_0011)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(c1_2150_0011)).ToString("000000000000"))
                         JISYFDW(87, OUTCNT) = If(c1_2150_0012 >= 0, "0" & Math.Abs(Decimal.Parse(c1_2150_0012)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(c1_2150_0012)).ToString("000000000000"))
                         JISYFDW(88, OUTCNT) = If(c1_2150_0013 >= 0, "0" & Math.Abs(Decimal.Parse(c1_2150_0013)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(c1_2150_0013)).ToString("000000000000"))

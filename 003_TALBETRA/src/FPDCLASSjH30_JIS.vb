@@ -426,9 +426,7 @@ Partial Public Class FPDCLASSjH30
                 JISK042BW1(3, RECCNT + MAX_COL) = strDATA.Substring(7, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") 'TUKI
                 JISK042BW1(4, RECCNT + MAX_COL) = strDATA.Substring(9, 6).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") 'SYUBETU
                 JISK042BW1(5, RECCNT + MAX_COL) = strDATA.Substring(15, 1).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") 'DIV
-                ' Offsets count decoded characters, not Shift-JIS bytes. A double-byte character
-                ' in a field shifts every later field by one place relative to a byte-counted
-                ' layout.
+                ' DJIY0701FAL pads the name field, so the character offsets match the byte layout.
                 JISK042BW1(6, RECCNT + MAX_COL) = strDATA.Substring(16, 84).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") 'SEQ
                 JISK042BW1(7, RECCNT + MAX_COL) = strDATA.Substring(100, 13).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") 'J0011 
                 JISK042BW1(8, RECCNT + MAX_COL) = strDATA.Substring(113, 13).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") 'J0012 

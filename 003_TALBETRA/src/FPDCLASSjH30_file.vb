@@ -293,7 +293,7 @@ Partial Public Class FPDCLASSjH30
             Next
 
         Catch ex As Exception
-            ' Every failure, including a short unit code or a non-numeric prefecture number, is
+            ' Every failure, including a non-numeric prefecture number, is
             ' rethrown with the method name in front and the original kept as InnerException.
             Throw New Exception("DJIY07024F11 " & ex.Message, ex)
         End Try

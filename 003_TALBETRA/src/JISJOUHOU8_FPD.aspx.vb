@@ -442,7 +442,7 @@ Partial Public Class FPDCLASSjH30
                     ' 8 row, 86 for t1, 95 for t2 and so on up to 131 for t6. Within a block J0011
                     ' is offset 0 and J0019 offset 8, so t3_J0015 lands in 104 + 4 = 108. When the
                     ' second query returned no row, or the column was NULL, the JU string is
-                    ' Nothing. Decimal.Parse then raises an exception and the whole export stops.
+                    ' "0" and is written as zero.
                     JISYFDW(86, OUTCNT) = If((JU01Y) >= 0, "0" & Math.Abs(Decimal.Parse(JU01Y)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(JU01Y)).ToString("000000000000"))
 
                     JISYFDW(87, OUTCNT) = If((JU0111) >= 0, "0" & Math.Abs(Decimal.Parse(JU0111)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(JU0111)).ToString("000000000000"))

@@ -87,7 +87,7 @@ Partial Public Class FPDCLASSjH30
                     SQLw = ""
                     ' This self-join needs all 15 DIV rows (01 to 15) for the same year,
                     ' prefecture and insurer. If even one is missing, it returns no row and every
-                    ' item 15 to 29 stays Nothing.
+                    ' item 15 to 29 stays "0".
                     SQLw = SQLw & "SELECT t1.J0161 As t1_J0161,t2.J0161 As t2_J0161,t3.J0161 As t3_J0161,t4.J0161 As t4_J0161,t5.J0161 As t5_J0161,t6.J0161 As t6_J0161,t7.J0161 As t7_J0161,t8.J0161 As t8_J0161,t9.J0161 As t9_J0161,t10.J0161 As t10_J0161,t11.J0161 As t11_J0161,t12.J0161 As t12_J0161,t13.J0161 As t13_J0161,t14.J0161 As t14_J0161,t15.J0161 As t15_J0161"
                     SQLw = SQLw & " FROM JISY08F121 As t1,JISY08F121 As t2,JISY08F121 As t3,JISY08F121 As t4,JISY08F121 As t5,JISY08F121 As t6,JISY08F121 As t7,JISY08F121 As t8,JISY08F121 As t9,JISY08F121 As t10,JISY08F121 As t11,JISY08F121 As t12,JISY08F121 As t13,JISY08F121 As t14,JISY08F121 As t15"
                     SQLw = SQLw & " WHERE t1.NENDO = t2.NENDO AND t1.TCD   = t2.TCD AND t1.HCD   = t2.HCD AND t1.NENDO = t3.NENDO AND t1.TCD   = t3.TCD AND t1.HCD   = t3.HCD AND t1.NENDO = t4.NENDO AND t1.TCD   = t4.TCD AND t1.HCD   = t4.HCD AND t1.NENDO = t5.NENDO AND t1.TCD   = t5.TCD AND t1.HCD   = t5.HCD AND t1.NENDO = t6.NENDO AND t1.TCD   = t6.TCD AND t1.HCD   = t6.HCD AND t1.NENDO = t7.NENDO AND t1.TCD   = t7.TCD AND t1.HCD   = t7.HCD AND t1.NENDO = t8.NENDO AND t1.TCD   = t8.TCD AND t1.HCD   = t8.HCD AND t1.NENDO = t9.NENDO AND t1.TCD   = t9.TCD AND t1.HCD   = t9.HCD AND t1.NENDO = t10.NENDO AND t1.TCD   = t10.TCD AND t1.HCD   = t10.HCD AND t1.NENDO = t11.NENDO AND t1.TCD   = t11.TCD AND t1.HCD   = t11.HCD AND t1.NENDO = t12.NENDO AND t1.TCD   = t12.TCD AND t1.HCD   = t12.HCD AND t1.NENDO = t13.NENDO AND t1.TCD   = t13.TCD AND t1.HCD   = t13.HCD AND t1.NENDO = t14.NENDO AND t1.TCD   = t14.TCD AND t1.HCD   = t14.HCD AND t1.NENDO = t15.NENDO AND t1.TCD   = t15.TCD AND t1.HCD   = t15.HCD AND "
@@ -143,9 +143,8 @@ Partial Public Class FPDCLASSjH30
                         If IsDBNull(dr2("t1_J1509")) = False Then t2(8) = dr2("t1_J1509")
                     End If
 
-                    ' Every value below must be non-null and numeric. For Nothing, the >= 0 test
-                    ' passes as zero, but Decimal.Parse then throws, and the whole call fails for
-                    ' that record.
+                    ' Every value below is numeric; a missing row or a null column leaves "0",
+                    ' written as zero.
                     Dim s1 As String = t1(0)
                     Dim s2 As String = t1(1)
                     Dim s3 As String = t1(2)

@@ -141,7 +141,7 @@ Partial Public Class FPDCLASSjH30
                         ' is used is not fixed.
                         mReader.Read()
 
-                        ' A null column leaves its slot as Nothing.
+                        ' A null column leaves its slot at its start value.
                         If IsDBNull(mReader("t1_J0001")) = False Then
                             KOBUF(0) = mReader("t1_J0001")
                         End If
@@ -501,10 +501,9 @@ Partial Public Class FPDCLASSjH30
                         JISYFDW(48, OUTCNT) = KOBUF01
                     End If
 
-                    ' Slots are strings, so the test converts them to a number. An empty slot (a
-                    ' null column, or no detail row at all) passes the test as 0, but
-                    ' Decimal.Parse then throws on Nothing, and the exception stops the whole
-                    ' export.
+                    ' Slots are strings, so the test converts them to a number. A slot not filled
+                    ' (a null column, or no detail row at all) is still "0" and is written as
+                    ' zero.
                     If KOBUF11 >= 0 Then
                         JISYFDW(85, OUTCNT) = "0" & Math.Abs(Decimal.Parse(KOBUF11)).ToString("000000000000")     'NO2　歳出決算額(12)②
                     Else
