@@ -101,4 +101,94 @@ Public Class FdRuleTests
         Assert.StartsWith("""令和04年度"",103,""山口テスト村"",5,6,0,0,,0,", lines(1))
     End Sub
 
+    ''' <summary>65 の市 665 を 保険者マスタ・報告マスタ（J_FPD = 1）に置き、tables の行を消す</summary>
+    Private Shared Sub 県65の保険者(ByVal ParamArray tables() As String)
+        For Each t As String In tables.Concat({"保険者マスタ", "報告マスタ"})
+            TestDb.Exec("DELETE FROM " & t & " WHERE TCD = 65 AND HCD = 665")
+        Next
+        TestDb.Exec("INSERT INTO 保険者マスタ (TCD, HCD, HNM, TNM, DIV) VALUES (65, 665, ?, ?, 1)", "テスト市", "テスト県")
+        TestDb.Exec("INSERT INTO 報告マスタ (TCD, HCD, J_FPD) VALUES (65, 665, 1)")
+    End Sub
+
+    ''' <summary>JPC の様式（DJON0C037 → DJON0C038）：書いた 1 行は JISCNT に 1 と数える（0 なら画面は「出力対象のデータが有りませんでした」）</summary>
+    <Fact>
+    Public Sub JPCの様式は書いた行の数をJISCNTに足す()
+        県65の保険者("JISNC13")
+        TestDb.Exec("INSERT INTO JISNC13 (NENDO, TCD, HCD, DIV, J7011) VALUES ('2022/01/01', 65, 665, 0, 5)")
+        Dim f As String = Path.GetTempFileName()
+        Dim fd As New FPDCLASSjH30
+        fd.Open("kokuho")
+        Try
+            fd.OUTCNT = -1
+            fd.JISCNT = 0
+            Assert.True(fd.DJON0C037("2022/01/01", "2022/01/01", "65", "665"))
+            Assert.True(fd.DJON0C038("2022/01/01", "2022/01/01", f, "65", "665"))
+            Assert.Equal(1, File.ReadAllLines(f).Length)
+            Assert.Equal(1, fd.JISCNT)
+        Finally
+            fd.Close()
+        End Try
+    End Sub
+
+    ''' <summary>様式6（DJOY060032）：JISY07002 に明細の行（DIV 2）がない保険者も、106 番の金額を 0 として書き出す（TCD 66 の市 103）</summary>
+    <Fact>
+    Public Sub 様式6は明細の行がなくても0で書き出す()
+        For Each t As String In {"保険者マスタ", "報告マスタ", "JISY07001", "JISY07002"}
+            TestDb.Exec("DELETE FROM " & t & " WHERE TCD = 66 AND HCD = 103")
+        Next
+        TestDb.Exec("INSERT INTO 保険者マスタ (TCD, HCD, HNM, TNM, DIV) VALUES (66, 103, ?, ?, 1)", "テスト市", "テスト県")
+        TestDb.Exec("INSERT INTO 報告マスタ (TCD, HCD, J_FPD) VALUES (66, 103, 1)")
+        TestDb.Exec("INSERT INTO JISY07001 (NENDO, TCD, HCD, DIV, J2201) VALUES ('2022/04/01', 66, 103, 2, 7)")
+        Dim fd As New FPDCLASSjH30
+        fd.Open("kokuho")
+        Try
+            Assert.True(fd.DJOY060032("2022/04/01", "2022/04/01", "66", "103"))
+            Assert.Equal("0000000000000", fd.JISYFDW(106, fd.OUTCNT))
+            Assert.Equal("0000000000007", fd.JISYFDW(107, fd.OUTCNT))
+        Finally
+            fd.Close()
+        End Try
+    End Sub
+
+    ''' <summary>様式１の読込（DJIY01001）を 2 ファイル続けると、2 つ目は 1 つ目の末尾の改行で空いた列の後ではなく続きに入り、保存（DJIY01002）で 2 つ目の保険者も JISY01 に入る（TCD 61）</summary>
+    <Fact>
+    Public Sub 様式1を2ファイル続けて読むと2つ目の保険者も保存される()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ja-JP")
+        TestDb.Exec("DELETE FROM JISY01 WHERE TCD = 61 AND HCD IN (611, 612)")
+        TestDb.Exec("DELETE FROM 保険者マスタ WHERE TCD = 61 AND HCD IN (611, 612)")
+        TestDb.Exec("INSERT INTO 保険者マスタ (TCD, HCD, HNM, TNM, DIV, SEL) VALUES (61, 611, ?, ?, 1, 1), (61, 612, ?, ?, 1, 1)", "テスト市", "テスト県", "テスト町", "テスト県")
+        Dim files As New List(Of String)
+        For Each hcd As String In {"611", "612"}
+            Dim f As String = Path.GetTempFileName()
+            File.WriteAllText(f, "2261" & hcd & New String("0"c, 800 - 7) & vbCrLf, SJIS)
+            files.Add(f)
+        Next
+        Dim fd As New FPDCLASSjH30
+        fd.Open("kokuho")
+        Try
+            fd.WORK_SET()
+            Assert.True(fd.DJIY01001(files(0)))
+            Assert.True(fd.DJIY01001(files(1)))
+            Assert.True(fd.DJIY01002("2022/01/01", "2022/01/02", "61"))
+        Finally
+            fd.Close()
+        End Try
+        Assert.Equal(1L, CLng(TestDb.Value("SELECT COUNT(*) FROM JISY01 WHERE TCD = 61 AND HCD = 611")))
+        Assert.Equal(1L, CLng(TestDb.Value("SELECT COUNT(*) FROM JISY01 WHERE TCD = 61 AND HCD = 612")))
+    End Sub
+
+    ''' <summary>様式７の１（DJIY0701F01）：事業所の名称（84 バイト）に全角の文字があっても、後の項目はバイトの位置から読む（TCD 62）</summary>
+    <Fact>
+    Public Sub 様式7の1は名称が全角でも後の項目をバイトの位置で読む()
+        Dim name As String = "テスト事業所６２"
+        Dim rec As String = "2262103" & "01" & "000001" & "1" & name & Space(84 - SJIS.GetByteCount(name)) & "0000000000005" & "1234567890" & "0000000000111"
+        rec &= New String("0"c, 1024 - SJIS.GetByteCount(rec))
+        Dim f As String = Path.GetTempFileName()
+        File.WriteAllBytes(f, SJIS.GetBytes(rec & vbCrLf))
+        Dim rd As New FPDCLASSjH30
+        Assert.True(rd.DJIY0701F01(f))
+        Assert.Equal(name, rd.JISYFDW2(6, 0))
+        Assert.Equal({"0000000000005", "1234567890", "0000000000111"}, {rd.JISYFDW2(78, 0), rd.JISYFDW2(8, 0), rd.JISYFDW2(9, 0)})
+    End Sub
+
 End Class
