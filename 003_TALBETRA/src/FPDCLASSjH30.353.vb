@@ -75,6 +75,7 @@ Partial Public Class FPDCLASSjH30
             cmdDb06011103 = dbj.ExecuteSql2(strSQL)       'クエリーの実行
 
             If cmdDb06011103.HasRows = True Then
+                DJOY06011103 = True
                 Do While cmdDb06011103.Read
                     作業用日付 = cmdDb06011103.Item("tb1_NENDO")
 
@@ -191,7 +192,6 @@ Partial Public Class FPDCLASSjH30
                 cmdDb06011103 = Nothing
             End If
         End Try
-        DJOY06011103 = True
 
     End Function
 
