@@ -79,14 +79,14 @@ Partial Public Class FPDCLASSjH30
         DJOY06021Z = False
 
         Try
+            '対象データカウンタ
+            OUTCNT = 0
+
             ' Code page 932 is Shift-JIS. Every record is written in this encoding.
             Dim SJIS As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
             ' False overwrites any existing file at gPATH, so an earlier output is lost even if
             ' this run writes nothing.
             DT = New System.IO.StreamWriter(gPATH, False, SJIS)
-
-            '対象データカウンタ
-            OUTCNT = 0
 
             OdrDR = dbj.ExecuteSql2(strSQL)
             ' With no rows, the file stays empty and the Finally block deletes it.
