@@ -71,7 +71,7 @@ Partial Public Class FPDCLASSjH30
                             WK_J2191(0) = sdr2("t1_J2191")
                         End If
                     End If
-                    Dim J2191 As String = WK_J2191(0)
+                    Dim J2191 As String = If(WK_J2191(0), "0")
 
                     OUTCNT = OUTCNT + 1
                     ' ReDim Preserve can only grow the last dimension, so rows run along it. Rows
