@@ -19,7 +19,7 @@ Partial Public Class FPDCLASSjH30
 				End If
 				Dim wNENDO As String = (Val(JISYFDW2(0, intI)) + 2000).ToString("0000") + "0101"
 				dtJISYFDW = Date.Parse(wNENDO.Substring(0, 4) & "/" & wNENDO.Substring(4, 2) & "/" & wNENDO.Substring(6, 2))
-				If JISYFDW2(7, intI) = "Y06004" And JISYFDW2(3, intI) = "01" And dtJISYFDW >= g開始年度 And dtJISYFDW <= g終了年度 Then
+				If JISYFDW2(7, intI) = "Y06004" And JISYFDW2(3, intI) = "01" And CDate(dtJISYFDW) >= CDate(g開始年度) And CDate(dtJISYFDW) <= CDate(g終了年度) Then
 					Dim wTCD As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
 					Dim wDIV As String = 3
 					Dim wCHKKEY As String = Date.Parse(dtJISYFDW).ToString("yyyy") & "000000" & wTCD & Val(JISYFDW2(2, intI)).ToString("000") & Integer.Parse(wDIV).ToString("00")
