@@ -561,7 +561,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY070112F02 " + ex.Message, ex)
         Finally
             If GetDF_TBL IsNot Nothing Then GetDF_TBL.Dispose()
-            ' The outer reader is disposed after both normal completion and failure.
+            ' Both readers are disposed after both normal completion and failure.
             If HIHO_TBL IsNot Nothing Then HIHO_TBL.Dispose()
         End Try
 
