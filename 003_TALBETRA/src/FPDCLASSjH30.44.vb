@@ -120,7 +120,7 @@ Partial Public Class FPDCLASSjH30
                 ' while the three parts above use the untrimmed one. NENDO in 附表事業名 must match
                 ' W年度's text form for a name to be found.
                 If w年度文字.Trim <> "" And W地域支援事業名.Trim <> "" Then
-                    SQLSTR = SQLSTR & ",J304001 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W地域支援事業名.Trim & "'")) & "'"
+                    SQLSTR = SQLSTR & ",J304001 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & SqlEsc(W地域支援事業名.Trim) & "'")) & "'"
                 Else
                     SQLSTR = SQLSTR & ",J304001 = ''"
                 End If
@@ -136,7 +136,7 @@ Partial Public Class FPDCLASSjH30
                 SQLSTR = SQLSTR & ",J300302 = '" & SqlEsc(If(W要支援者.Trim <> "", Mid(W要支援者, 3, 2), "")) & "'"
                 SQLSTR = SQLSTR & ",J300402 = '" & SqlEsc(If(W要支援者.Trim <> "", Mid(W要支援者, 5, 2), "")) & "'"
                 If w年度文字.Trim <> "" And W要支援者.Trim <> "" Then
-                    SQLSTR = SQLSTR & ",J304002 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W要支援者.Trim & "'")) & "'"
+                    SQLSTR = SQLSTR & ",J304002 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & SqlEsc(W要支援者.Trim) & "'")) & "'"
                 Else
                     SQLSTR = SQLSTR & ",J304002 = ''"
                 End If
@@ -148,7 +148,7 @@ Partial Public Class FPDCLASSjH30
                 SQLSTR = SQLSTR & ",J300303 = '" & SqlEsc(If(W事業対象者.Trim <> "", Mid(W事業対象者, 3, 2), "")) & "'"
                 SQLSTR = SQLSTR & ",J300403 = '" & SqlEsc(If(W事業対象者.Trim <> "", Mid(W事業対象者, 5, 2), "")) & "'"
                 If w年度文字.Trim <> "" And W事業対象者.Trim <> "" Then
-                    SQLSTR = SQLSTR & ",J304003 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W事業対象者.Trim & "'")) & "'"
+                    SQLSTR = SQLSTR & ",J304003 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & SqlEsc(W事業対象者.Trim) & "'")) & "'"
                 Else
                     SQLSTR = SQLSTR & ",J304003 = ''"
                 End If
@@ -160,7 +160,7 @@ Partial Public Class FPDCLASSjH30
                 SQLSTR = SQLSTR & ",J300304 = '" & SqlEsc(If(W一般高齢者.Trim <> "", Mid(W一般高齢者, 3, 2), "")) & "'"
                 SQLSTR = SQLSTR & ",J300404 = '" & SqlEsc(If(W一般高齢者.Trim <> "", Mid(W一般高齢者, 5, 2), "")) & "'"
                 If w年度文字.Trim <> "" And W一般高齢者.Trim <> "" Then
-                    SQLSTR = SQLSTR & ",J304004 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W一般高齢者.Trim & "'")) & "'"
+                    SQLSTR = SQLSTR & ",J304004 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & SqlEsc(W一般高齢者.Trim) & "'")) & "'"
                 Else
                     SQLSTR = SQLSTR & ",J304004 = ''"
                 End If
@@ -172,7 +172,7 @@ Partial Public Class FPDCLASSjH30
                 SQLSTR = SQLSTR & ",J300305 = '" & SqlEsc(If(W対象者推計数.Trim <> "", Mid(W対象者推計数, 3, 2), "")) & "'"
                 SQLSTR = SQLSTR & ",J300405 = '" & SqlEsc(If(W対象者推計数.Trim <> "", Mid(W対象者推計数, 5, 2), "")) & "'"
                 If w年度文字.Trim <> "" And W対象者推計数.Trim <> "" Then
-                    SQLSTR = SQLSTR & ",J304005 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W対象者推計数.Trim & "'")) & "'"
+                    SQLSTR = SQLSTR & ",J304005 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & SqlEsc(W対象者推計数.Trim) & "'")) & "'"
                 Else
                     SQLSTR = SQLSTR & ",J304005 = ''"
                 End If
@@ -184,7 +184,7 @@ Partial Public Class FPDCLASSjH30
                 SQLSTR = SQLSTR & ",J300306 = '" & SqlEsc(If(W集計人数.Trim <> "", Mid(W集計人数, 3, 2), "")) & "'"
                 SQLSTR = SQLSTR & ",J300406 = '" & SqlEsc(If(W集計人数.Trim <> "", Mid(W集計人数, 5, 2), "")) & "'"
                 If w年度文字.Trim <> "" And W集計人数.Trim <> "" Then
-                    SQLSTR = SQLSTR & ",J304006 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W集計人数.Trim & "'")) & "'"
+                    SQLSTR = SQLSTR & ",J304006 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & SqlEsc(W集計人数.Trim) & "'")) & "'"
                 Else
                     SQLSTR = SQLSTR & ",J304006 = ''"
                 End If
@@ -196,7 +196,7 @@ Partial Public Class FPDCLASSjH30
                 SQLSTR = SQLSTR & ",J300307 = '" & SqlEsc(If(W推計利用人数.Trim <> "", Mid(W推計利用人数, 3, 2), "")) & "'"
                 SQLSTR = SQLSTR & ",J300407 = '" & SqlEsc(If(W推計利用人数.Trim <> "", Mid(W推計利用人数, 5, 2), "")) & "'"
                 If w年度文字.Trim <> "" And W推計利用人数.Trim <> "" Then
-                    SQLSTR = SQLSTR & ",J304007 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W推計利用人数.Trim & "'")) & "'"
+                    SQLSTR = SQLSTR & ",J304007 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & SqlEsc(W推計利用人数.Trim) & "'")) & "'"
                 Else
                     SQLSTR = SQLSTR & ",J304007 = ''"
                 End If
@@ -208,7 +208,7 @@ Partial Public Class FPDCLASSjH30
                 SQLSTR = SQLSTR & ",J300308 = '" & SqlEsc(If(W集計利用人数.Trim <> "", Mid(W集計利用人数, 3, 2), "")) & "'"
                 SQLSTR = SQLSTR & ",J300408 = '" & SqlEsc(If(W集計利用人数.Trim <> "", Mid(W集計利用人数, 5, 2), "")) & "'"
                 If w年度文字.Trim <> "" And W集計利用人数.Trim <> "" Then
-                    SQLSTR = SQLSTR & ",J304008 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W集計利用人数.Trim & "'")) & "'"
+                    SQLSTR = SQLSTR & ",J304008 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & SqlEsc(W集計利用人数.Trim) & "'")) & "'"
                 Else
                     SQLSTR = SQLSTR & ",J304008 = ''"
                 End If
@@ -220,7 +220,7 @@ Partial Public Class FPDCLASSjH30
                 SQLSTR = SQLSTR & ",J300309 = '" & SqlEsc(If(W集計実人数.Trim <> "", Mid(W集計実人数, 3, 2), "")) & "'"
                 SQLSTR = SQLSTR & ",J300409 = '" & SqlEsc(If(W集計実人数.Trim <> "", Mid(W集計実人数, 5, 2), "")) & "'"
                 If w年度文字.Trim <> "" And W集計実人数.Trim <> "" Then
-                    SQLSTR = SQLSTR & ",J304009 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W集計実人数.Trim & "'")) & "'"
+                    SQLSTR = SQLSTR & ",J304009 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & SqlEsc(W集計実人数.Trim) & "'")) & "'"
                 Else
                     SQLSTR = SQLSTR & ",J304009 = ''"
                 End If
@@ -243,7 +243,7 @@ Partial Public Class FPDCLASSjH30
                 SQLSTR = SQLSTR & ",J400301 = '" & SqlEsc(If(W要支援者1.Trim <> "", Mid(W要支援者1, 3, 2), "")) & "'"
                 SQLSTR = SQLSTR & ",J400401 = '" & SqlEsc(If(W要支援者1.Trim <> "", Mid(W要支援者1, 5, 2), "")) & "'"
                 If w年度文字.Trim <> "" And W要支援者1.Trim <> "" Then
-                    SQLSTR = SQLSTR & ",J404001 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W要支援者1.Trim & "'")) & "'"
+                    SQLSTR = SQLSTR & ",J404001 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & SqlEsc(W要支援者1.Trim) & "'")) & "'"
                 Else
                     SQLSTR = SQLSTR & ",J404001 = ''"
                 End If
@@ -255,7 +255,7 @@ Partial Public Class FPDCLASSjH30
                 SQLSTR = SQLSTR & ",J400302 = '" & SqlEsc(If(W事業対象者1.Trim <> "", Mid(W事業対象者1, 3, 2), "")) & "'"
                 SQLSTR = SQLSTR & ",J400402 = '" & SqlEsc(If(W事業対象者1.Trim <> "", Mid(W事業対象者1, 5, 2), "")) & "'"
                 If w年度文字.Trim <> "" And W事業対象者1.Trim <> "" Then
-                    SQLSTR = SQLSTR & ",J404002 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W事業対象者1.Trim & "'")) & "'"
+                    SQLSTR = SQLSTR & ",J404002 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & SqlEsc(W事業対象者1.Trim) & "'")) & "'"
                 Else
                     SQLSTR = SQLSTR & ",J404002 = ''"
                 End If
@@ -267,7 +267,7 @@ Partial Public Class FPDCLASSjH30
                 SQLSTR = SQLSTR & ",J400303 = '" & SqlEsc(If(W一般高齢者1.Trim <> "", Mid(W一般高齢者1, 3, 2), "")) & "'"
                 SQLSTR = SQLSTR & ",J400403 = '" & SqlEsc(If(W一般高齢者1.Trim <> "", Mid(W一般高齢者1, 5, 2), "")) & "'"
                 If w年度文字.Trim <> "" And W一般高齢者1.Trim <> "" Then
-                    SQLSTR = SQLSTR & ",J404003 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W一般高齢者1.Trim & "'")) & "'"
+                    SQLSTR = SQLSTR & ",J404003 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & SqlEsc(W一般高齢者1.Trim) & "'")) & "'"
                 Else
                     SQLSTR = SQLSTR & ",J404003 = ''"
                 End If
@@ -279,7 +279,7 @@ Partial Public Class FPDCLASSjH30
                 SQLSTR = SQLSTR & ",J400304 = '" & SqlEsc(If(W対象者推計数1.Trim <> "", Mid(W対象者推計数1, 3, 2), "")) & "'"
                 SQLSTR = SQLSTR & ",J400404 = '" & SqlEsc(If(W対象者推計数1.Trim <> "", Mid(W対象者推計数1, 5, 2), "")) & "'"
                 If w年度文字.Trim <> "" And W対象者推計数1.Trim <> "" Then
-                    SQLSTR = SQLSTR & ",J404004 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W対象者推計数1.Trim & "'")) & "'"
+                    SQLSTR = SQLSTR & ",J404004 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & SqlEsc(W対象者推計数1.Trim) & "'")) & "'"
                 Else
                     SQLSTR = SQLSTR & ",J404004 = ''"
                 End If
@@ -291,7 +291,7 @@ Partial Public Class FPDCLASSjH30
                 SQLSTR = SQLSTR & ",J400305 = '" & SqlEsc(If(W集計人数1.Trim <> "", Mid(W集計人数1, 3, 2), "")) & "'"
                 SQLSTR = SQLSTR & ",J400405 = '" & SqlEsc(If(W集計人数1.Trim <> "", Mid(W集計人数1, 5, 2), "")) & "'"
                 If w年度文字.Trim <> "" And W集計人数1.Trim <> "" Then
-                    SQLSTR = SQLSTR & ",J404005 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W集計人数1.Trim & "'")) & "'"
+                    SQLSTR = SQLSTR & ",J404005 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & SqlEsc(W集計人数1.Trim) & "'")) & "'"
                 Else
                     SQLSTR = SQLSTR & ",J404005 = ''"
                 End If
@@ -303,7 +303,7 @@ Partial Public Class FPDCLASSjH30
                 SQLSTR = SQLSTR & ",J400306 = '" & SqlEsc(If(W推計利用人数1.Trim <> "", Mid(W推計利用人数1, 3, 2), "")) & "'"
                 SQLSTR = SQLSTR & ",J400406 = '" & SqlEsc(If(W推計利用人数1.Trim <> "", Mid(W推計利用人数1, 5, 2), "")) & "'"
                 If w年度文字.Trim <> "" And W推計利用人数1.Trim <> "" Then
-                    SQLSTR = SQLSTR & ",J404006 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W推計利用人数1.Trim & "'")) & "'"
+                    SQLSTR = SQLSTR & ",J404006 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & SqlEsc(W推計利用人数1.Trim) & "'")) & "'"
                 Else
                     SQLSTR = SQLSTR & ",J404006 = ''"
                 End If
@@ -315,7 +315,7 @@ Partial Public Class FPDCLASSjH30
                 SQLSTR = SQLSTR & ",J400307 = '" & SqlEsc(If(W集計利用人数1.Trim <> "", Mid(W集計利用人数1, 3, 2), "")) & "'"
                 SQLSTR = SQLSTR & ",J400407 = '" & SqlEsc(If(W集計利用人数1.Trim <> "", Mid(W集計利用人数1, 5, 2), "")) & "'"
                 If w年度文字.Trim <> "" And W集計利用人数1.Trim <> "" Then
-                    SQLSTR = SQLSTR & ",J404007 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W集計利用人数1.Trim & "'")) & "'"
+                    SQLSTR = SQLSTR & ",J404007 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & SqlEsc(W集計利用人数1.Trim) & "'")) & "'"
                 Else
                     SQLSTR = SQLSTR & ",J404007 = ''"
                 End If
@@ -327,7 +327,7 @@ Partial Public Class FPDCLASSjH30
                 SQLSTR = SQLSTR & ",J400308 = '" & SqlEsc(If(W集計実人数1.Trim <> "", Mid(W集計実人数1, 3, 2), "")) & "'"
                 SQLSTR = SQLSTR & ",J400408 = '" & SqlEsc(If(W集計実人数1.Trim <> "", Mid(W集計実人数1, 5, 2), "")) & "'"
                 If w年度文字.Trim <> "" And W集計実人数1.Trim <> "" Then
-                    SQLSTR = SQLSTR & ",J404008 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W集計実人数1.Trim & "'")) & "'"
+                    SQLSTR = SQLSTR & ",J404008 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & SqlEsc(W集計実人数1.Trim) & "'")) & "'"
                 Else
                     SQLSTR = SQLSTR & ",J404008 = ''"
                 End If
@@ -339,7 +339,7 @@ Partial Public Class FPDCLASSjH30
                 SQLSTR = SQLSTR & ",J400309 = '" & SqlEsc(If(W地域支援事業名2.Trim <> "", Mid(W地域支援事業名2, 3, 2), "")) & "'"
                 SQLSTR = SQLSTR & ",J400409 = '" & SqlEsc(If(W地域支援事業名2.Trim <> "", Mid(W地域支援事業名2, 5, 2), "")) & "'"
                 If w年度文字.Trim <> "" And W地域支援事業名2.Trim <> "" Then
-                    SQLSTR = SQLSTR & ",J404009 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W地域支援事業名2.Trim & "'")) & "'"
+                    SQLSTR = SQLSTR & ",J404009 = '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & SqlEsc(W地域支援事業名2.Trim) & "'")) & "'"
                 Else
                     SQLSTR = SQLSTR & ",J404009 = ''"
                 End If
@@ -565,7 +565,7 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR = SQLSTR & ",'" & SqlEsc(If(W地域支援事業名.Trim <> "", Mid(W地域支援事業名, 3, 2), "")) & "'"
                     SQLSTR = SQLSTR & ",'" & SqlEsc(If(W地域支援事業名.Trim <> "", Mid(W地域支援事業名, 5, 2), "")) & "'"
                     If w年度文字.Trim <> "" And W地域支援事業名.Trim <> "" Then
-                        SQLSTR = SQLSTR & ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W地域支援事業名.Trim & "'")) & "'"
+                        SQLSTR = SQLSTR & ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & SqlEsc(W地域支援事業名.Trim) & "'")) & "'"
                     Else
                         SQLSTR = SQLSTR & ",''"
                     End If
@@ -577,7 +577,7 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR = SQLSTR & ",'" & SqlEsc(If(W要支援者.Trim <> "", Mid(W要支援者, 3, 2), "")) & "'"
                     SQLSTR = SQLSTR & ",'" & SqlEsc(If(W要支援者.Trim <> "", Mid(W要支援者, 5, 2), "")) & "'"
                     If w年度文字.Trim <> "" And W要支援者.Trim <> "" Then
-                        SQLSTR = SQLSTR & ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W要支援者.Trim & "'")) & "'"
+                        SQLSTR = SQLSTR & ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & SqlEsc(W要支援者.Trim) & "'")) & "'"
                     Else
                         SQLSTR = SQLSTR & ",''"
                     End If
@@ -589,7 +589,7 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR = SQLSTR & ",'" & SqlEsc(If(W事業対象者.Trim <> "", Mid(W事業対象者, 3, 2), "")) & "'"
                     SQLSTR = SQLSTR & ",'" & SqlEsc(If(W事業対象者.Trim <> "", Mid(W事業対象者, 5, 2), "")) & "'"
                     If w年度文字.Trim <> "" And W事業対象者.Trim <> "" Then
-                        SQLSTR = SQLSTR & ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W事業対象者.Trim & "'")) & "'"
+                        SQLSTR = SQLSTR & ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & SqlEsc(W事業対象者.Trim) & "'")) & "'"
                     Else
                         SQLSTR = SQLSTR & ",''"
                     End If
@@ -601,7 +601,7 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR = SQLSTR & ",'" & SqlEsc(If(W一般高齢者.Trim <> "", Mid(W一般高齢者, 3, 2), "")) & "'"
                     SQLSTR = SQLSTR & ",'" & SqlEsc(If(W一般高齢者.Trim <> "", Mid(W一般高齢者, 5, 2), "")) & "'"
                     If w年度文字.Trim <> "" And W一般高齢者.Trim <> "" Then
-                        SQLSTR = SQLSTR & ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W一般高齢者.Trim & "'")) & "'"
+                        SQLSTR = SQLSTR & ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & SqlEsc(W一般高齢者.Trim) & "'")) & "'"
                     Else
                         SQLSTR = SQLSTR & ",''"
                     End If
@@ -613,7 +613,7 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR = SQLSTR & ",'" & SqlEsc(If(W対象者推計数.Trim <> "", Mid(W対象者推計数, 3, 2), "")) & "'"
                     SQLSTR = SQLSTR & ",'" & SqlEsc(If(W対象者推計数.Trim <> "", Mid(W対象者推計数, 5, 2), "")) & "'"
                     If w年度文字.Trim <> "" And W対象者推計数.Trim <> "" Then
-                        SQLSTR = SQLSTR & ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W対象者推計数.Trim & "'")) & "'"
+                        SQLSTR = SQLSTR & ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & SqlEsc(W対象者推計数.Trim) & "'")) & "'"
                     Else
                         SQLSTR = SQLSTR & ",''"
                     End If
@@ -625,7 +625,7 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR = SQLSTR & ",'" & SqlEsc(If(W集計人数.Trim <> "", Mid(W集計人数, 3, 2), "")) & "'"
                     SQLSTR = SQLSTR & ",'" & SqlEsc(If(W集計人数.Trim <> "", Mid(W集計人数, 5, 2), "")) & "'"
                     If w年度文字.Trim <> "" And W集計人数.Trim <> "" Then
-                        SQLSTR = SQLSTR & ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W集計人数.Trim & "'")) & "'"
+                        SQLSTR = SQLSTR & ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & SqlEsc(W集計人数.Trim) & "'")) & "'"
                     Else
                         SQLSTR = SQLSTR & ",''"
                     End If
@@ -637,7 +637,7 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR = SQLSTR & ",'" & SqlEsc(If(W推計利用人数.Trim <> "", Mid(W推計利用人数, 3, 2), "")) & "'"
                     SQLSTR = SQLSTR & ",'" & SqlEsc(If(W推計利用人数.Trim <> "", Mid(W推計利用人数, 5, 2), "")) & "'"
                     If w年度文字.Trim <> "" And W推計利用人数.Trim <> "" Then
-                        SQLSTR = SQLSTR & ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W推計利用人数.Trim & "'")) & "'"
+                        SQLSTR = SQLSTR & ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & SqlEsc(W推計利用人数.Trim) & "'")) & "'"
                     Else
                         SQLSTR = SQLSTR & ",''"
                     End If
@@ -649,7 +649,7 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR = SQLSTR & ",'" & SqlEsc(If(W集計利用人数.Trim <> "", Mid(W集計利用人数, 3, 2), "")) & "'"
                     SQLSTR = SQLSTR & ",'" & SqlEsc(If(W集計利用人数.Trim <> "", Mid(W集計利用人数, 5, 2), "")) & "'"
                     If w年度文字.Trim <> "" And W集計利用人数.Trim <> "" Then
-                        SQLSTR = SQLSTR & ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W集計利用人数.Trim & "'")) & "'"
+                        SQLSTR = SQLSTR & ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & SqlEsc(W集計利用人数.Trim) & "'")) & "'"
                     Else
                         SQLSTR = SQLSTR & ",''"
                     End If
@@ -661,7 +661,7 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR = SQLSTR & ",'" & SqlEsc(If(W集計実人数.Trim <> "", Mid(W集計実人数, 3, 2), "")) & "'"
                     SQLSTR = SQLSTR & ",'" & SqlEsc(If(W集計実人数.Trim <> "", Mid(W集計実人数, 5, 2), "")) & "'"
                     If w年度文字.Trim <> "" And W集計実人数.Trim <> "" Then
-                        SQLSTR = SQLSTR & ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W集計実人数.Trim & "'")) & "'"
+                        SQLSTR = SQLSTR & ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & SqlEsc(W集計実人数.Trim) & "'")) & "'"
                     Else
                         SQLSTR = SQLSTR & ",''"
                     End If
@@ -679,7 +679,7 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR = SQLSTR & ",'" & SqlEsc(If(W要支援者1.Trim <> "", Mid(W要支援者1, 3, 2), "")) & "'"
                     SQLSTR = SQLSTR & ",'" & SqlEsc(If(W要支援者1.Trim <> "", Mid(W要支援者1, 5, 2), "")) & "'"
                     If w年度文字.Trim <> "" And W要支援者1.Trim <> "" Then
-                        SQLSTR = SQLSTR & ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W要支援者1.Trim & "'")) & "'"
+                        SQLSTR = SQLSTR & ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & SqlEsc(W要支援者1.Trim) & "'")) & "'"
                     Else
                         SQLSTR = SQLSTR & ",''"
                     End If
@@ -691,7 +691,7 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR = SQLSTR & ",'" & SqlEsc(If(W事業対象者1.Trim <> "", Mid(W事業対象者1, 3, 2), "")) & "'"
                     SQLSTR = SQLSTR & ",'" & SqlEsc(If(W事業対象者1.Trim <> "", Mid(W事業対象者1, 5, 2), "")) & "'"
                     If w年度文字.Trim <> "" And W事業対象者1.Trim <> "" Then
-                        SQLSTR = SQLSTR & ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W事業対象者1.Trim & "'")) & "'"
+                        SQLSTR = SQLSTR & ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & SqlEsc(W事業対象者1.Trim) & "'")) & "'"
                     Else
                         SQLSTR = SQLSTR & ",''"
                     End If
@@ -703,7 +703,7 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR = SQLSTR & ",'" & SqlEsc(If(W一般高齢者1.Trim <> "", Mid(W一般高齢者1, 3, 2), "")) & "'"
                     SQLSTR = SQLSTR & ",'" & SqlEsc(If(W一般高齢者1.Trim <> "", Mid(W一般高齢者1, 5, 2), "")) & "'"
                     If w年度文字.Trim <> "" And W一般高齢者1.Trim <> "" Then
-                        SQLSTR = SQLSTR & ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W一般高齢者1.Trim & "'")) & "'"
+                        SQLSTR = SQLSTR & ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & SqlEsc(W一般高齢者1.Trim) & "'")) & "'"
                     Else
                         SQLSTR = SQLSTR & ",''"
                     End If
@@ -715,7 +715,7 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR = SQLSTR & ",'" & SqlEsc(If(W対象者推計数1.Trim <> "", Mid(W対象者推計数1, 3, 2), "")) & "'"
                     SQLSTR = SQLSTR & ",'" & SqlEsc(If(W対象者推計数1.Trim <> "", Mid(W対象者推計数1, 5, 2), "")) & "'"
                     If w年度文字.Trim <> "" And W対象者推計数1.Trim <> "" Then
-                        SQLSTR = SQLSTR & ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W対象者推計数1.Trim & "'")) & "'"
+                        SQLSTR = SQLSTR & ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & SqlEsc(W対象者推計数1.Trim) & "'")) & "'"
                     Else
                         SQLSTR = SQLSTR & ",''"
                     End If
@@ -727,7 +727,7 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR = SQLSTR & ",'" & SqlEsc(If(W集計人数1.Trim <> "", Mid(W集計人数1, 3, 2), "")) & "'"
                     SQLSTR = SQLSTR & ",'" & SqlEsc(If(W集計人数1.Trim <> "", Mid(W集計人数1, 5, 2), "")) & "'"
                     If w年度文字.Trim <> "" And W集計人数1.Trim <> "" Then
-                        SQLSTR = SQLSTR & ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W集計人数1.Trim & "'")) & "'"
+                        SQLSTR = SQLSTR & ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & SqlEsc(W集計人数1.Trim) & "'")) & "'"
                     Else
                         SQLSTR = SQLSTR & ",''"
                     End If
@@ -739,7 +739,7 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR = SQLSTR & ",'" & SqlEsc(If(W推計利用人数1.Trim <> "", Mid(W推計利用人数1, 3, 2), "")) & "'"
                     SQLSTR = SQLSTR & ",'" & SqlEsc(If(W推計利用人数1.Trim <> "", Mid(W推計利用人数1, 5, 2), "")) & "'"
                     If w年度文字.Trim <> "" And W推計利用人数1.Trim <> "" Then
-                        SQLSTR = SQLSTR & ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W推計利用人数1.Trim & "'")) & "'"
+                        SQLSTR = SQLSTR & ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & SqlEsc(W推計利用人数1.Trim) & "'")) & "'"
                     Else
                         SQLSTR = SQLSTR & ",''"
                     End If
@@ -751,7 +751,7 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR = SQLSTR & ",'" & SqlEsc(If(W集計利用人数1.Trim <> "", Mid(W集計利用人数1, 3, 2), "")) & "'"
                     SQLSTR = SQLSTR & ",'" & SqlEsc(If(W集計利用人数1.Trim <> "", Mid(W集計利用人数1, 5, 2), "")) & "'"
                     If w年度文字.Trim <> "" And W集計利用人数1.Trim <> "" Then
-                        SQLSTR = SQLSTR & ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W集計利用人数1.Trim & "'")) & "'"
+                        SQLSTR = SQLSTR & ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & SqlEsc(W集計利用人数1.Trim) & "'")) & "'"
                     Else
                         SQLSTR = SQLSTR & ",''"
                     End If
@@ -763,7 +763,7 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR = SQLSTR & ",'" & SqlEsc(If(W集計実人数1.Trim <> "", Mid(W集計実人数1, 3, 2), "")) & "'"
                     SQLSTR = SQLSTR & ",'" & SqlEsc(If(W集計実人数1.Trim <> "", Mid(W集計実人数1, 5, 2), "")) & "'"
                     If w年度文字.Trim <> "" And W集計実人数1.Trim <> "" Then
-                        SQLSTR = SQLSTR & ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W集計実人数1.Trim & "'")) & "'"
+                        SQLSTR = SQLSTR & ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & SqlEsc(W集計実人数1.Trim) & "'")) & "'"
                     Else
                         SQLSTR = SQLSTR & ",''"
                     End If
@@ -775,7 +775,7 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR = SQLSTR & ",'" & SqlEsc(If(W地域支援事業名2.Trim <> "", Mid(W地域支援事業名2, 3, 2), "")) & "'"
                     SQLSTR = SQLSTR & ",'" & SqlEsc(If(W地域支援事業名2.Trim <> "", Mid(W地域支援事業名2, 5, 2), "")) & "'"
                     If w年度文字.Trim <> "" And W地域支援事業名2.Trim <> "" Then
-                        SQLSTR = SQLSTR & ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & W地域支援事業名2.Trim & "'")) & "'"
+                        SQLSTR = SQLSTR & ", '" & SqlEsc(Refer("附表事業名", "中名称", "NENDO='" & W年度 & "' AND 区分=2 AND CD='" & SqlEsc(W地域支援事業名2.Trim) & "'")) & "'"
                     Else
                         SQLSTR = SQLSTR & ",''"
                     End If
