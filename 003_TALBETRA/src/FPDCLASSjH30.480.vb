@@ -204,13 +204,14 @@ Partial Public Class FPDCLASSjH30
             ' width is also a 1024-byte width only while every character written is single-byte.
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
 
+            ' OUTCNT is reset before the file is opened and before the query. A failure in opening
+            ' the file, in ExecuteSql2 or in building the first row then leaves it at 0, so the
+            ' Finally block adds nothing to JISCNT and deletes the file at gPATH.
+            OUTCNT = 0
+
             ' False truncates any existing file. The file is created before the query runs, so it
             ' exists even when no row matches; the Finally block removes it in that case.
             sw = New IO.StreamWriter(gPATH, False, enc)
-
-            ' OUTCNT is reset before the query. A failure in ExecuteSql2 or in building the first
-            ' row then leaves it at 0, and the Finally block deletes the file created just above.
-            OUTCNT = 0
 
             myreader = dbj.ExecuteSql2(SQLSTR)
 
