@@ -43,7 +43,7 @@ Partial Public Class FPDCLASSjH30
         SQL = SQL & ", tb1.J2815 As tb1_J2815"               '13: +--+ 基金拠出納付金(退職)
         SQL = SQL & " from JISY07011 As tb1 "
         If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = "" Then
-            SQL = SQL & " where  tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "'  " _
+            SQL = SQL & " where  tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "'  " _
                     & " and  " _
                     & " tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString _
                     & " and  " _
@@ -59,7 +59,7 @@ Partial Public Class FPDCLASSjH30
                     & " and tb1.HCD<>'913' and tb1.HCD<>'914')  " _
                     & " and   tb1.DIV=" & gDIV
         Else
-            SQL = SQL & " where  tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "'  " _
+            SQL = SQL & " where  tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "'  " _
                     & " and  " _
                     & " tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "  " _
                     & " and  " _
