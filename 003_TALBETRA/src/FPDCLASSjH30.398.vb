@@ -201,13 +201,13 @@ Partial Public Class FPDCLASSjH30
             ' equal byte widths only while everything written is single-byte. That holds for the
             ' digits, signs and blanks, but for the input flags it depends on the data.
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
-            ' False means an existing file at gPATH is replaced, not appended to. From here on the
-            ' file exists, even if no row follows.
-            outf = New System.IO.StreamWriter(gPATH, False, enc)
-            ' OUTCNT is reset on every call, after the file is opened and before the query. The
+            ' OUTCNT is reset on every call, before the file is opened and before the query. The
             ' Finally block therefore judges only this export when it decides whether to delete
             ' the file and how much to add to JISCNT.
             OUTCNT = 0
+            ' False means an existing file at gPATH is replaced, not appended to. From here on the
+            ' file exists, even if no row follows.
+            outf = New System.IO.StreamWriter(gPATH, False, enc)
             dr_cmp = dbj.ExecuteSql2(SQLtxt)
             ' With no rows the loop is skipped, OUTCNT stays 0, and the Finally block deletes the
             ' file.
