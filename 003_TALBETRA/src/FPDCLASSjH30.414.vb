@@ -254,7 +254,7 @@ Partial Public Class FPDCLASSjH30
                     ' The database evaluates the additions, so t1 through t6 pick the rows with
                     ' DIV 2 through 7. DIV 1 is the summary row already read by the outer query.
                     ' All six aliases are inner-joined, so if any one DIV row is missing for this
-                    ' key, the query returns no row and all 60 slots stay Nothing.
+                    ' key, the query returns no row and all 60 slots keep their start values.
                     strSQLX &= " AND t1.DIV=01+1" _
                            & " AND " _
                            & "t2.DIV=02+1" _
@@ -275,12 +275,15 @@ Partial Public Class FPDCLASSjH30
                     ' The slot index is (alias number − 1) × 10 + column offset. J0001 has offset
                     ' 0 and J0011–J0019 have offsets 1–9, so t4_J0015 lands in slot 35. ReDim (60)
                     ' creates 61 slots, 0–60, and slot 60 is never filled. A NULL column leaves
-                    ' its slot Nothing.
+                    ' its slot at its start value ("0" for the amounts).
                     Dim int金額() As String
                     ReDim int金額(60)
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+                        int金額(k) = "0"
+                    Next
 
                     ' Slots are assigned only when the query returned rows; otherwise every slot
-                    ' keeps Nothing.
+                    ' keeps its start value.
                     If dtrTBL.HasRows AndAlso dtrTBL.Read() Then
                         If Not IsDBNull(dtrTBL("t1_J0001")) Then int金額(00) = dtrTBL.Item("t1_J0001")
                         If Not IsDBNull(dtrTBL("t1_J0011")) Then int金額(01) = dtrTBL.Item("t1_J0011")
