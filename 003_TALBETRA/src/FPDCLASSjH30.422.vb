@@ -107,10 +107,10 @@ Partial Public Class FPDCLASSjH30
 
                     dr2 = dbj.ExecuteSql2(SSQL2)
 
-                    ' This has eight slots, of which 0 to 6 are used. A slot stays Nothing when
-                    ' there is no matching row or the column is NULL, but the formatting below
-                    ' expects every slot to hold a number.
-                    Dim w要介護等給付費の状況 = New String(7) {}
+                    ' This has eight slots, of which 0 to 6 are used. A slot stays "0" when
+                    ' there is no matching row or the column is NULL, so the formatting below
+                    ' always gets a number.
+                    Dim w要介護等給付費の状況 = New String(7) {"0", "0", "0", "0", "0", "0", "0", "0"}
                     ' Only the first matching row is read.
                     If dr2.HasRows AndAlso dr2.Read() Then
                         If IsDBNull(dr2("t1_J3501")) = False Then
