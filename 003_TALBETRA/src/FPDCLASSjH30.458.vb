@@ -115,6 +115,7 @@ Partial Public Class FPDCLASSjH30
                                "AND t1.TCD=" & cn("tb1_TCD") & _
                                " AND t1.HCD=" & cn("tb1_HCD")
                     ' SQLの発行
+                    If rsft IsNot Nothing Then rsft.Dispose()
                     rsft = DirectCast(dbj.ExecuteSql2(strSQL1), OdbcDataReader)
 
                     ' Indexes 1–8 hold J2501–J2506, J2508 and J2509 in that order; J2507 is not
@@ -223,6 +224,7 @@ Partial Public Class FPDCLASSjH30
             ' inner exception.
             Throw New Exception("DJOY07013F06 " + ex.Message, ex)
         Finally
+            If rsft IsNot Nothing Then rsft.Dispose()
             ' The outer reader is closed whether the loop finishes or throws.
             If (cn IsNot Nothing) Then
                 cn.Dispose()
