@@ -201,11 +201,11 @@ Partial Public Class FPDCLASSjH30
         Try
             '2015/01/19 character set utf8→sjis
             Dim FN As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
+            ' OUTCNT is a class-level counter. It is reset before the file is opened so that only
+            ' this run's rows are added to JISCNT.
+            OUTCNT = 0
             ' Passing False overwrites any existing file at gPATH instead of appending to it.
             SW = New System.IO.StreamWriter(gPATH, False, FN)
-            ' OUTCNT is a class-level counter. It is reset here so that only this run's rows are
-            ' added to JISCNT.
-            OUTCNT = 0
 
             'SQL実行
             rs = dbj.ExecuteSql2(SQL)
