@@ -181,11 +181,14 @@ Partial Public Class FPDCLASSjH30
                     ' carry into this one. The bound 60 gives slots 0 to 60, and slots 0 to 59 are
                     ' filled.
                     ReDim list(60)
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+                        list(k) = "0"
+                    Next
 
-                    ' With no joined row, every slot of list stays Nothing. The group fields below
-                    ' are then built from those empty slots.
+                    ' With no joined row, the J0001 slots and the J0017 slots stay Nothing and the
+                    ' other slots keep "0". The group fields below are built from these values.
                     If myReader1.HasRows AndAlso myReader1.Read() Then
-                        ' The IsDBNull checks leave a NULL column as Nothing in its slot rather
+                        ' The IsDBNull checks leave a NULL column at its start value rather
                         ' than storing DBNull.
                         If Not IsDBNull(myReader1("t1_J0001")) Then
                             list(0) = myReader1("t1_J0001")
