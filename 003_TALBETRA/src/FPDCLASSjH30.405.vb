@@ -190,7 +190,7 @@ Partial Public Class FPDCLASSjH30
                     ' Each alias reads its own DIV, from 01+15 = 16 for t1 up to 15+15 = 30 for
                     ' t15, so t15 has the same DIV as the outer row. All fifteen are inner-joined,
                     ' so if one DIV row is missing the query returns nothing and every supply slot
-                    ' stays empty.
+                    ' stays "0".
                     strSQL1 += " AND t1.DIV=01+15 AND t2.DIV=02+15 AND t3.DIV=03+15 AND t4.DIV=04+15 AND t5.DIV=05+15 AND t6.DIV=06+15 AND t7.DIV=07+15 AND t8.DIV=08+15 AND t9.DIV=09+15 AND t10.DIV=10+15 AND t11.DIV=11+15 AND t12.DIV=12+15 AND t13.DIV=13+15 AND t14.DIV=14+15 AND t15.DIV=15+15"
 
                     If rs1 IsNot Nothing Then rs1.Dispose()

@@ -158,7 +158,7 @@ Partial Public Class FPDCLASSjH30
                     End If
                     ' These reads undo the slot layout above: J0001 sits at 0, 9, 18, 27, 36, 45,
                     ' and each later column is shifted by its position within the nine-slot block.
-                    ' A NULL column, or no joined row at all, leaves the slot as Nothing.
+                    ' A NULL column, or no joined row at all, leaves the slot at its start value.
                     Dim w_T1_J0001 As String = bufBigTenHoSei(0)
                     Dim w_T2_J0001 As String = bufBigTenHoSei(9)
                     Dim w_T3_J0001 As String = bufBigTenHoSei(18)

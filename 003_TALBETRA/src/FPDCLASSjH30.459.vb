@@ -380,8 +380,8 @@ Partial Public Class FPDCLASSjH30
                     ' Slot 4 is the run date, not a date from the data, so rerunning the same
                     ' years changes this field.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
-                    ' Slot 5 is the DIV that Refer2 returns from 保険者マスタ for this HCD, passed
-                    ' through Val, so a non-numeric result becomes "0".
+                    ' Slot 5 is the DIV that Refer2 returns from 保険者マスタ for this HCD and TCD,
+                    ' passed through Val, so a non-numeric result becomes "0".
                     JISYFDW(5, OUTCNT) = (Val(Refer2("保険者マスタ", "DIV", "HCD=" & jrs1("tb1_HCD") & " and TCD=" & jrs1("tb1_TCD")))).ToString("0")
                     ' Slot 6 is a fixed run of 84 spaces. Slots 7 to 46, 54 to 76 and those above
                     ' 132 are not written by this method.

@@ -633,11 +633,11 @@ Partial Public Class FPDCLASSjH30
             End If
         Catch ex As Exception
             ' Prefixes the method name to the message and keeps the original exception as
-            ' InnerException. The Finally block still runs and disposes reader1.
+            ' InnerException. The Finally block still runs and disposes reader1 and reader2.
             Throw New Exception("DJOY07016F02 " & ex.Message, ex)
         Finally
             If reader2 IsNot Nothing Then reader2.Dispose()
-            ' reader1 is disposed on both the success path and the failure path.
+            ' reader1 and reader2 are disposed on both the success path and the failure path.
             If reader1 IsNot Nothing Then
                 reader1.Dispose()
             End If
