@@ -30,7 +30,7 @@ Partial Public Class FPDCLASSjH30
         '2013/10/25 tb1.DIV=10を訂正データを出力対象とする 数値以外は更新対象外箇所の為
         If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = "" Then
             strSQL &= " where " &
-                        " tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "' " &
+                        " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " &
             "  and  " &
                         " tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " " & " " &
             "and  " &
@@ -48,7 +48,7 @@ Partial Public Class FPDCLASSjH30
                         "and tb1.HCD<>'911' and tb1.HCD<>'912' and tb1.HCD<>'913' and tb1.HCD<>'914')"
         Else
             strSQL &= " where " &
-                        " tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "' " &
+                        " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " &
             "  and  " &
                         " tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " " &
             "  and  " &

@@ -29,7 +29,7 @@ Partial Public Class FPDCLASSjH30
         USQL = USQL + ", tb1.HCD  As tb1_HCD "
         USQL = USQL + " from JISY08F11C As tb1 "
         If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = "" Then
-            USQL = USQL + " where  tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "'"
+            USQL = USQL + " where  tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "'"
             USQL = USQL + "   and   tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString
             '高診連時は除外 20180322
             USQL = USQL + "  and   tb1.DIV=15"
@@ -39,7 +39,7 @@ Partial Public Class FPDCLASSjH30
             '後期を抽出除外
             USQL = USQL + " and  (tb1.HCD<>'901' and tb1.HCD<>'902' and tb1.HCD<>'903' and tb1.HCD<>'904' and tb1.HCD<>'905' and tb1.HCD<>'906' and tb1.HCD<>'907' and tb1.HCD<>'908' and tb1.HCD<>'909' and tb1.HCD<>'910' and tb1.HCD<>'911' and tb1.HCD<>'912' and tb1.HCD<>'913' and tb1.HCD<>'914')"
         Else
-            USQL = USQL + " where  tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "' "
+            USQL = USQL + " where  tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' "
             USQL = USQL + "  and   tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString
             USQL = USQL + "   and   tb1.HCD=" & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString
             '高診連時は除外 20180322

@@ -71,10 +71,10 @@ Partial Public Class FPDCLASSjH30
         SelK = SelK & ",tb1.J0105 as tb1_J0105"
         SelK = SelK & " from JISNB as tb1 "
         If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = "" Then
-            SelK = SelK + " where " + " tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "'  " + " and " + "  tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString() + " and " + "  EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD) " + " and " + "  (select J_FPD from 報告マスタ where TCD=tb1.TCD  " + " and " + "  HCD=tb1.HCD)=1" + " and " & _
+            SelK = SelK + " where " + " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "'  " + " and " + "  tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString() + " and " + "  EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD) " + " and " + "  (select J_FPD from 報告マスタ where TCD=tb1.TCD  " + " and " + "  HCD=tb1.HCD)=1" + " and " & _
                                 " (tb1.HCD<>000 and tb1.HCD<>888 and tb1.HCD<>999)"
         Else
-            SelK = SelK + " where " + " tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "'  " + " and " + "  tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString() + "  " + " and " + "  tb1.HCD=" & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString() + " and " + "  EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD) " + " and " + "  (select J_FPD from 報告マスタ where TCD=tb1.TCD  " + " and " + "  HCD=tb1.HCD)=1" + " and " &
+            SelK = SelK + " where " + " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "'  " + " and " + "  tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString() + "  " + " and " + "  tb1.HCD=" & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString() + " and " + "  EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD) " + " and " + "  (select J_FPD from 報告マスタ where TCD=tb1.TCD  " + " and " + "  HCD=tb1.HCD)=1" + " and " &
                     " (tb1.HCD<>000 and tb1.HCD<>888 and tb1.HCD<>999) "
 
         End If

@@ -102,7 +102,7 @@ Partial Public Class FPDCLASSjH30
         '***** ODBC"WHERE"部組み立て
         If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = "" Then
             WW_ODBCSTR += " where " _
-                   & " tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "' " _
+                   & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " _
                    & "  and " _
                    & "  tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString() & "" _
                    & " and " _
@@ -119,7 +119,7 @@ Partial Public Class FPDCLASSjH30
                    & "  tb1.DIV=00"
         Else
             WW_ODBCSTR += " where " _
-                   & " tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "' " _
+                   & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " _
                    & "  and " _
                    & "  tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString() & " " _
                    & "  and " _

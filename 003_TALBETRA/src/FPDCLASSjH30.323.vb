@@ -79,7 +79,7 @@ Partial Public Class FPDCLASSjH30
 
         '病棟別状況票テーブルより抽出
         If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = "" Then
-            KYOSTR = KYOSTR & " where " & " tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "' " & _
+            KYOSTR = KYOSTR & " where " & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " & _
              "  and  " & " tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & _
                " and  " & " EXISTS(SELECT HCD FROM 保険者マスタ " & "WHERE HCD =  tb1.HCD and TCD=tb1.TCD) " & _
                " and  " & " (select J_FPD from 報告マスタ where TCD=tb1.TCD  " & _
@@ -92,7 +92,7 @@ Partial Public Class FPDCLASSjH30
                    " and tb1.HCD<>'912' and tb1.HCD<>'913' and tb1.HCD<>'914')  " & _
                       " and  " & " tb1.DIV=04"
         Else
-            KYOSTR = KYOSTR & " where " & " tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "' " & _
+            KYOSTR = KYOSTR & " where " & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " & _
               "  and  " & " tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & _
               "   and  " & " tb1.HCD=" & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & _
               " and  " & " EXISTS(SELECT HCD FROM 保険者マスタ " & "WHERE HCD =  tb1.HCD and TCD=tb1.TCD) " & _

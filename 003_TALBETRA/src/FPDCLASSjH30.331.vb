@@ -31,7 +31,7 @@ Partial Public Class FPDCLASSjH30
         SQLSTR = SQLSTR & " from JISY07002 As tb1 "
         If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = "" Then
             SQLSTR = SQLSTR & " where " &
-                          " tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "'" & "  " &
+                          " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "'" & "  " &
                           " and " & "  tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString &
                           " and " & "  EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD) " &
                           " and " & "  (select J_FPD from 報告マスタ where TCD=tb1.TCD   and   HCD=tb1.HCD)=1 and " &
@@ -39,7 +39,7 @@ Partial Public Class FPDCLASSjH30
                           " and " & "  tb1.DIV=01"
         Else
             SQLSTR = SQLSTR & " where " &
-                          " tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "'" & "  " &
+                          " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "'" & "  " &
                           " and " & "  tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "  " &
                           " and " & "  tb1.HCD=" & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString &
                           " and " & "  EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD) " &

@@ -45,7 +45,7 @@ Partial Public Class FPDCLASSjH30
         wkSTR += " from JISY07011 As tb1 "
         If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = "" Then
             wkSTR += " where " _
-                  & " tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "' " _
+                  & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " _
                   & " " & " and " _
                   & " " & " tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString _
                   & " and " _
@@ -65,7 +65,7 @@ Partial Public Class FPDCLASSjH30
                   & " " & " tb1.DIV=" & gDIV
         Else
             wkSTR += " where " _
-                  & " tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "' " _
+                  & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " _
                   & " " & " and " _
                   & " " & " tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " " _
                   & " " & " and " _

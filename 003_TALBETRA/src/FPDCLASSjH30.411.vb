@@ -70,7 +70,7 @@ Partial Public Class FPDCLASSjH30
         ' With no insurer given, every insurer of the prefecture is read, except HCD 901 to 914.
         If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = "" Then
             SqlTxt &= " where " &
-                    " tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "' " &
+                    " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " &
                     "  and " &
                     "  tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString &
         "  and " &
@@ -89,7 +89,7 @@ Partial Public Class FPDCLASSjH30
         "  tb1.KBN='" & gKBN & "'"
         Else
             SqlTxt &= " where " &
-                        " tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "' " &
+                        " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " &
                         "  and " &
                         "  tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " " &
         "  and " &

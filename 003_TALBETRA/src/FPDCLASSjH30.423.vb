@@ -35,7 +35,7 @@ Partial Public Class FPDCLASSjH30
 
         If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = "" Then
             strSQL = strSQL & " where " &
-                        " tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "'" &
+                        " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "'" &
                         "   and   tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString &
                         "  and   tb1.DIV=46" &
                         " and   EXISTS(" &
@@ -45,7 +45,7 @@ Partial Public Class FPDCLASSjH30
                         "  and   tb1.KBN='" & gKBN & "'"
         Else
             strSQL = strSQL & " where " &
-                        " tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "'" &
+                        " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "'" &
                         "   and   tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString &
                         "   and   tb1.HCD=" & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString &
                         "   and   tb1.DIV=46" &

@@ -70,7 +70,7 @@ Partial Public Class FPDCLASSjH30
             ' The row with DIV=60 anchors each insurer, who must also be in 保険者マスタ, have J_FPD=1
             ' in 報告マスタ, and not be 901 to 914.
             SQL = SQL & " where " _
-                & " tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "' " _
+                & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " _
                 & "  and " _
                 & "  tb1.TCD=" & Val(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ).ToString() & " " _
                 & " and " _
@@ -86,7 +86,7 @@ Partial Public Class FPDCLASSjH30
                 & "  tb1.KBN='" & gKBN & "'"
         Else
             SQL = SQL & " where " _
-                & " tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "' " _
+                & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " _
                 & "  and " _
                 & "  tb1.TCD=" & Val(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ).ToString() & " " _
                 & "  and " _

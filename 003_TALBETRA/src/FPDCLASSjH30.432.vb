@@ -24,7 +24,7 @@ Partial Public Class FPDCLASSjH30
         SQL1 = SQL1 & " from JISY08F121 As tb1 "
         If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = "" Then
             SQL1 = SQL1 & " where "
-            SQL1 = SQL1 & " tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "' "
+            SQL1 = SQL1 & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' "
             SQL1 = SQL1 & "  and  "
             SQL1 = SQL1 & " tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " "
             SQL1 = SQL1 & " and  "
@@ -40,7 +40,7 @@ Partial Public Class FPDCLASSjH30
             SQL1 = SQL1 & " and  (tb1.HCD<>'901' and tb1.HCD<>'902' and tb1.HCD<>'903' and tb1.HCD<>'904' and tb1.HCD<>'905' and tb1.HCD<>'906' and tb1.HCD<>'907' and tb1.HCD<>'908' and tb1.HCD<>'909' and tb1.HCD<>'910' and tb1.HCD<>'911' and tb1.HCD<>'912' and tb1.HCD<>'913' and tb1.HCD<>'914')"
         Else
             SQL1 = SQL1 & " where "
-            SQL1 = SQL1 & " tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "' "
+            SQL1 = SQL1 & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' "
             SQL1 = SQL1 & "  and  "
             SQL1 = SQL1 & " tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " "
             SQL1 = SQL1 & "  and  "

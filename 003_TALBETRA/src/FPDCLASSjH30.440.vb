@@ -45,7 +45,7 @@ Partial Public Class FPDCLASSjH30
 
         If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = "" Then
             strSQL &= " where " _
-                     & " tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "' " _
+                     & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " _
                      & "  and " _
                      & "  tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString _
                      & "  and " _
@@ -67,7 +67,7 @@ Partial Public Class FPDCLASSjH30
                      & "and tb1.HCD<>'913' and tb1.HCD<>'914')"
         Else
             strSQL &= " where " _
-                & " tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "' " _
+                & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " _
                 & "  and " _
                 & "  tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " " _
                 & "  and " _

@@ -34,7 +34,7 @@ Partial Public Class FPDCLASSjH30
 
         If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = "" Then
             SQLSTR += " where " _
-                         & " tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "' " _
+                         & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " _
                          & "  and " _
                          & "  tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " " _
                          & " and  " _
@@ -54,7 +54,7 @@ Partial Public Class FPDCLASSjH30
                          & " tb1.HCD<>'913' and tb1.HCD<>'914')"
         Else
             SQLSTR += " where " _
-                         & " tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "' " _
+                         & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " _
                          & "  and " _
                          & "  tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " " _
                          & "  and " _
@@ -234,7 +234,7 @@ Partial Public Class FPDCLASSjH30
 
         If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = "" Then
             SQLSTR += " where " _
-                         & " tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "' " _
+                         & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " _
                          & "  and " _
                          & "  tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " " _
                          & " and  " _
@@ -254,7 +254,7 @@ Partial Public Class FPDCLASSjH30
                          & " tb1.HCD<>'913' and tb1.HCD<>'914')"
         Else
             SQLSTR += " where " _
-                         & " tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "' " _
+                         & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " _
                          & "  and " _
                          & "  tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " " _
                          & "  and " _

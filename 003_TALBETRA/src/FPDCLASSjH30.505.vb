@@ -34,7 +34,7 @@ Partial Public Class FPDCLASSjH30
         SQL += " from JISY08KF721 As tb1 "
 
         If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = "" Then
-            SQL = SQL & " where  tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "'" & _
+            SQL = SQL & " where  tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "'" & _
                         "   and   tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & _
                         "  and   tb1.DIV=60" & _
                         " and   EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD) " & _
@@ -44,7 +44,7 @@ Partial Public Class FPDCLASSjH30
                         " and tb1.HCD<>'913' and tb1.HCD<>'914')" & _
                         "   and   tb1.KBN='" & gKBN & "'"
         Else
-            SQL = SQL & " where  tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "'" & _
+            SQL = SQL & " where  tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "'" & _
                         "   and   tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & _
                         "   and   tb1.HCD=" & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & _
                         "   and   tb1.DIV=60" & _

@@ -34,7 +34,7 @@ Partial Public Class FPDCLASSjH30
 
         If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = "" Then
             SQL += " where " _
-                           & " tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "' " _
+                           & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " _
                            & "  and   tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString() _
                            & "  and   tb1.DIV=19" _
                            & " and   EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD) " _
@@ -45,7 +45,7 @@ Partial Public Class FPDCLASSjH30
 
         Else
             SQL += " where " _
-                           & " tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "' " _
+                           & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " _
                            & "  and   tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString() _
                            & "   and   tb1.HCD=" & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString() _
                            & "   and   tb1.DIV=19" _

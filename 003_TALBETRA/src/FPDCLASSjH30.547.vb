@@ -27,14 +27,14 @@ Partial Public Class FPDCLASSjH30
         SQL = SQL & " from JISY08F21C As tb1 "
         '２０１８年６月２２日　修正　取りまとめ
         If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = "" Then
-            SQL = SQL & " where  tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "' " &
+            SQL = SQL & " where  tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " &
                          "  and   tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " " &
                          " and   tb1.DIV=28" & " and " & _
                          "  EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD) " & _
                          " and   (select J_FPD from 報告マスタ where TCD=tb1.TCD   and   HCD=tb1.HCD)=1" & _
                           " and  (tb1.HCD<>'901' and tb1.HCD<>'902' and tb1.HCD<>'903' and tb1.HCD<>'904' and tb1.HCD<>'905' and tb1.HCD<>'906' and tb1.HCD<>'907' and tb1.HCD<>'908' and tb1.HCD<>'909' and tb1.HCD<>'910' and tb1.HCD<>'911' and tb1.HCD<>'912' and tb1.HCD<>'913' and tb1.HCD<>'914')"
         Else
-            SQL = SQL & " where  tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "' " &
+            SQL = SQL & " where  tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " &
                          "  and   tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " " &
                          "  and   tb1.HCD=" & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & " " &
                          "  and   tb1.DIV=28" & " and " & _

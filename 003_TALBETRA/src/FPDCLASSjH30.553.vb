@@ -47,7 +47,7 @@ Partial Public Class FPDCLASSjH30
 
         If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = "" Then
 
-            strSQL += " where " & " tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "'" & "  and  " & " tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " " & " and  " & " tb1.DIV=17" _
+            strSQL += " where " & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "'" & "  and  " & " tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " " & " and  " & " tb1.DIV=17" _
                         & " and  " & " EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD = " _
                                         & " tb1.HCD and TCD=tb1.TCD) " _
                         & " and  " & " (select J_FPD from 報告マスタ where TCD=tb1.TCD  " _
@@ -55,7 +55,7 @@ Partial Public Class FPDCLASSjH30
                         & " (tb1.HCD<>'901' and tb1.HCD<>'902' and tb1.HCD<>'903' and tb1.HCD<>'904' and tb1.HCD<>'905' and tb1.HCD<>'906' and tb1.HCD<>'907' and tb1.HCD<>'908' and tb1.HCD<>'909' and tb1.HCD<>'910' and tb1.HCD<>'911' and tb1.HCD<>'912' and tb1.HCD<>'913' and tb1.HCD<>'914')"
         Else
 
-            strSQL += " where " & " tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "'" & "  and  " & " tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "  " & " and  " & " tb1.HCD=" & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "  " & " and  " & " tb1.DIV=17" _
+            strSQL += " where " & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "'" & "  and  " & " tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "  " & " and  " & " tb1.HCD=" & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "  " & " and  " & " tb1.DIV=17" _
                         & " and  " & " EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD = " _
                                         & " tb1.HCD and TCD=tb1.TCD) " _
                         & " and  " & " (select J_FPD from 報告マスタ where TCD=tb1.TCD  " _

@@ -43,7 +43,7 @@ Partial Public Class FPDCLASSjH30
         Sql += " from JISY08F21B As tb1 "
 
         If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = "" Then
-            Sql = Sql & " where " & " tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "'  " & _
+            Sql = Sql & " where " & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "'  " & _
                         " and " & "  tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString() & _
                         "  and " & "  tb1.DIV=8" & _
                         " and " & "  EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD) " & _
@@ -54,7 +54,7 @@ Partial Public Class FPDCLASSjH30
                         " and tb1.HCD<>'911' and tb1.HCD<>'912' and tb1.HCD<>'913' and tb1.HCD<>'914')"
 
         Else
-            Sql = Sql & " where " & " tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "'  " & _
+            Sql = Sql & " where " & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "'  " & _
                         " and " & "  tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString() & _
                         "   and " & "  tb1.HCD=" & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString() & _
                         "   and " & "  tb1.DIV=8" & _

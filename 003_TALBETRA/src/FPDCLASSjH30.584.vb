@@ -36,7 +36,7 @@ Partial Public Class FPDCLASSjH30
 
         If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = "" Then
             strSQL = strSQL & " where " +
-                     " tb1.NENDO between '" + g開始年度 + "' and '" + g終了年度 + "' " +
+                     " tb1.NENDO between '" + Replace(g開始年度, "'", "''") + "' and '" + Replace(g終了年度, "'", "''") + "' " +
                      "  and " +
                      "  tb1.TCD=" + gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString + " " +
                      " and " +
@@ -49,7 +49,7 @@ Partial Public Class FPDCLASSjH30
                      " (tb1.HCD<>'901' and tb1.HCD<>'902' and tb1.HCD<>'903' and tb1.HCD<>'904' and tb1.HCD<>'905' and tb1.HCD<>'906' and tb1.HCD<>'907' and tb1.HCD<>'908' and tb1.HCD<>'909' and tb1.HCD<>'910' and tb1.HCD<>'911' and tb1.HCD<>'912' and tb1.HCD<>'913' and tb1.HCD<>'914')"
         Else
             strSQL = strSQL & " where " +
-                     " tb1.NENDO between '" + g開始年度 + "' and '" + g終了年度 + "' " +
+                     " tb1.NENDO between '" + Replace(g開始年度, "'", "''") + "' and '" + Replace(g終了年度, "'", "''") + "' " +
                      "  and " +
                      "  tb1.TCD=" + gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString + " " +
                      "  and " +

@@ -34,7 +34,7 @@ Partial Public Class FPDCLASSjH30
         If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = "" Then
             SQLSTR = SQLSTR + " where "
 
-            SQLSTR = SQLSTR + " tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "' "
+            SQLSTR = SQLSTR + " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' "
             SQLSTR = SQLSTR + "  and " & "  tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString
             SQLSTR = SQLSTR + "  and " & "  tb1.DIV=28"
 
@@ -61,7 +61,7 @@ Partial Public Class FPDCLASSjH30
         Else
             SQLSTR = SQLSTR + " where "
 
-            SQLSTR = SQLSTR + " tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "' "
+            SQLSTR = SQLSTR + " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' "
             SQLSTR = SQLSTR + "  and " & "  tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " "
             SQLSTR = SQLSTR + "  and " & "  tb1.HCD=" & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & " "
             SQLSTR = SQLSTR + "  and " & "  tb1.DIV=28"

@@ -42,7 +42,7 @@ Partial Public Class FPDCLASSjH30
         If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = "" Then
             '全体
             w = w & " where " &
-                " tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "'" &
+                " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "'" &
                 "   and   tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " " &
                 " and   tb1.DIV=17" & " " &
                 "and   EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD) " &
@@ -52,7 +52,7 @@ Partial Public Class FPDCLASSjH30
         Else
             '保険者指定
             w = w & " where " &
-                " tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "'" &
+                " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "'" &
                 "   and   tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " " &
                 "  and   tb1.HCD=" & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & " " &
                 "  and   tb1.DIV=17" & " " &

@@ -28,7 +28,7 @@ Partial Public Class FPDCLASSjH30
         MySqlCmd += " from JISY08F31C As tb1 "
         If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = "" Then
             MySqlCmd += " where " _
-                        & " tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "' " _
+                        & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " _
                       & "  and " _
                       & "  tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " " _
                       & " and " _
@@ -40,7 +40,7 @@ Partial Public Class FPDCLASSjH30
                       & "  HCD=tb1.HCD)=1 and  (tb1.HCD<>'901' and tb1.HCD<>'902' and tb1.HCD<>'903' and tb1.HCD<>'904' and tb1.HCD<>'905' and tb1.HCD<>'906' and tb1.HCD<>'907' and tb1.HCD<>'908' and tb1.HCD<>'909' and tb1.HCD<>'910' and tb1.HCD<>'911' and tb1.HCD<>'912' and tb1.HCD<>'913' and tb1.HCD<>'914')"
         Else
             MySqlCmd += " where " _
-                        & " tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "' " _
+                        & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " _
                       & "  and " _
                       & "  tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " " _
                       & "  and " _

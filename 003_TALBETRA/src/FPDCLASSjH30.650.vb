@@ -45,7 +45,7 @@ Partial Public Class FPDCLASSjH30
         If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = "" Then
             '一括
             w_SQL = w_SQL & " where "
-            w_SQL = w_SQL & " tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "'   and "
+            w_SQL = w_SQL & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "'   and "
             w_SQL = w_SQL & "  tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "  and "
             w_SQL = w_SQL & "  tb1.DIV=10 and "
             '報告対象保険者であること
@@ -58,7 +58,7 @@ Partial Public Class FPDCLASSjH30
         Else
             '単一保険者指定
             w_SQL = w_SQL & " where "
-            w_SQL = w_SQL & " tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "'   and "
+            w_SQL = w_SQL & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "'   and "
             w_SQL = w_SQL & "  tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "   and "
             w_SQL = w_SQL & "  tb1.HCD=" & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "   and "
             w_SQL = w_SQL & "  tb1.DIV=10 and "

@@ -37,7 +37,7 @@ Partial Public Class FPDCLASSjH30
         Sql &= " from JISY09F22A As tb1 "
         If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = "" Then
             Sql &= " where " _
-                & " tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "' " _
+                & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " _
                 & "  and   tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString _
                 & " and   EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD) " _
                 & " and   (select J_FPD from 報告マスタ where TCD=tb1.TCD   and   HCD=tb1.HCD)=1" _
@@ -47,7 +47,7 @@ Partial Public Class FPDCLASSjH30
                 & "and tb1.HCD<>'913' and tb1.HCD<>'914')"
         Else
             Sql &= " where " _
-                & " tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "' " _
+                & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " _
                 & "  and   tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " " _
                 & "  and   tb1.HCD=" & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString _
                 & " and   EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD) " _

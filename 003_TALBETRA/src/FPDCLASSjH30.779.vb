@@ -52,7 +52,7 @@ Partial Public Class FPDCLASSjH30
         strSQL &= " from JISY10 as tb1 "
         If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = "" Then
             strSQL &= " where " _
-                   & " tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "' " _
+                   & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " _
                    & "  and " _
                    & "  tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString _
                    & " and " _
@@ -69,7 +69,7 @@ Partial Public Class FPDCLASSjH30
 
         Else
             strSQL &= " where " _
-                   & " tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "' " _
+                   & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " _
                    & "  and " _
                    & "  tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString _
                    & "   and " _

@@ -54,7 +54,7 @@ Partial Public Class FPDCLASSjH30
 
         '2.2.8 保険者毎に全市町村の数字を取り出す              *****************************************************
         If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = "" Then
-            SQLSTR1 &= " where  tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "' " &
+            SQLSTR1 &= " where  tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " &
                                 "  and   tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString &
                                 "  and   tb1.DIV=15 " &
                                 "and   EXISTS(SELECT HCD FROM 保険者マスタ " &
@@ -65,7 +65,7 @@ Partial Public Class FPDCLASSjH30
                                 "  and   HCD=tb1.HCD)=1 " &
                                 "and  (tb1.HCD<>'901' and tb1.HCD<>'902' and tb1.HCD<>'903' and tb1.HCD<>'904' and tb1.HCD<>'905' and tb1.HCD<>'906' and tb1.HCD<>'907' and tb1.HCD<>'908' and tb1.HCD<>'909' and tb1.HCD<>'910' and tb1.HCD<>'911' and tb1.HCD<>'912' and tb1.HCD<>'913' and tb1.HCD<>'914')"
         Else
-            SQLSTR1 &= " where  tb1.NENDO between '" & g開始年度 & "' and '" & g終了年度 & "' " &
+            SQLSTR1 &= " where  tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " &
                             "  and   tb1.TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "  " &
                             " and   tb1.HCD=" & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & " " &
                                 "  and   tb1.DIV=15 " &
