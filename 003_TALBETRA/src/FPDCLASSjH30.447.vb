@@ -97,10 +97,10 @@ Partial Public Class FPDCLASSjH30
                     If Sub1Dr IsNot Nothing Then Sub1Dr.Dispose()
                     Sub1Dr = dbj.ExecuteSql2(SubTxt)
 
-                    Dim TALBETRA20 As String() = New String(7) {}
+                    Dim TALBETRA20 As String() = New String(7) {"0", "0", "0", "0", "0", "0", "0", "0"}
 
                     ' Only the first detail row is used. With no row, all seven values stay
-                    ' Nothing.
+                    ' "0".
                     If Sub1Dr.HasRows = True AndAlso Sub1Dr.Read() Then
                         If IsDBNull(Sub1Dr("t1_J3501")) = False Then TALBETRA20(0) = Sub1Dr("t1_J3501")
                         If IsDBNull(Sub1Dr("t1_J3502")) = False Then TALBETRA20(1) = Sub1Dr("t1_J3502")

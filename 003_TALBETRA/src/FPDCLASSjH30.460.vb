@@ -149,10 +149,13 @@ Partial Public Class FPDCLASSjH30
                     ' Re-dimensioned for every outer row so that one year's category values cannot
                     ' carry over into the next. Slots 0-53 are used; 54 is never filled.
                     ReDim Tmp1(54)
+                    For Each k0 As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        Tmp1(k0) = "0"
+                    Next
 
 
-                    ' When the join returned nothing, every slot stays Nothing. A NULL column
-                    ' likewise leaves its slot as Nothing rather than zero.
+                    ' When the join returned nothing, every slot keeps its start value. A NULL
+                    ' column likewise leaves its slot at its start value.
                     If reader.HasRows = True AndAlso reader.Read() Then
                         ' Slot index is (category - 1) * 9 + position, with positions in the order
                         ' J0001, J0011, J0012, J0013, J0014, J0015, J0017, J0018, J0019. For

@@ -87,7 +87,7 @@ Partial Public Class FPDCLASSjH30
                     & "t1.HCD=" & ODR1("tb1_HCD")
                     If ODR2 IsNot Nothing Then ODR2.Dispose()
                     ODR2 = dbj.ExecuteSql2(SQLS2)
-                    Dim W31(7) As String
+                    Dim W31() As String = {"0", "0", "0", "0", "0", "0", "0", "0"}
                     ' Only the first detail row for the year, prefecture and insurer is used.
                     If ODR2.HasRows AndAlso ODR2.Read Then
                         '--助産料　：　保険（売上請求額） ＆ （請求額）
