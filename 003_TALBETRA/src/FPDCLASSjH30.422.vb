@@ -192,6 +192,7 @@ Partial Public Class FPDCLASSjH30
             ' Keeps the original exception as the inner one and prefixes the method name.
             Throw New Exception("DJOY070112F09 " & ex.Message, ex)
         Finally
+            If dr2 IsNot Nothing Then dr2.Dispose()
             If Not dr1 Is Nothing Then
                 dr1.Dispose()
             End If

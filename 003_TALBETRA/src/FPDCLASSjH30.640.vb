@@ -90,6 +90,7 @@ Partial Public Class FPDCLASSjH30
                     ' rows use DIV 8.
                     st2SQL = st2SQL & " AND t1.DIV=1+8"
 
+                    If jdr IsNot Nothing Then jdr.Dispose()
                     jdr = DirectCast(dbj.ExecuteSql2(st2SQL), OdbcDataReader)
 
                     ' Eleven slots (0 to 10), of which only 0 to 9 are filled, in the column order
@@ -123,6 +124,7 @@ Partial Public Class FPDCLASSjH30
                     st2SQL = st2SQL & " FROM JISY08F32D As t1"
                     st2SQL = st2SQL & " WHERE  t1.NENDO='" & Ck年度.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & jdr1("tb1_TCD") & " AND t1.HCD=" & jdr1("tb1_HCD")
 
+                    If jdr IsNot Nothing Then jdr.Dispose()
                     jdr = DirectCast(dbj.ExecuteSql2(st2SQL), OdbcDataReader)
 
 
@@ -267,6 +269,7 @@ Partial Public Class FPDCLASSjH30
             ' Records appended before the failure remain in JISYFDW.
             Throw New Exception("DJOY07034F02 " + ex.Message, ex)
         Finally
+            If jdr IsNot Nothing Then jdr.Dispose()
             If jdr1 IsNot Nothing Then
                 jdr1.Dispose()
             End If
