@@ -131,10 +131,10 @@ Partial Public Class FPDCLASSjH30
                             sSql = sSql & ",J0003 = '" & If(事業名.Trim <> "", 事業名.Substring(2, 2).Trim, "") & "'"
                             sSql = sSql & ",J0004 = '" & If(事業名.Trim <> "", 事業名.Substring(4, 2).Trim, "") & "'"
                             If w_年度.Trim <> "" And 事業名.Trim <> "" Then
-                                sSql = sSql & ",J0010 = '" & Me.Refer("附表事業名", "中名称",
+                                sSql = sSql & ",J0010 = '" & Replace(Me.Refer("附表事業名", "中名称",
                                                                       "NENDO='" & 年度 & "' " &
                                                                        "AND 区分=2 " &
-                                                                       "AND CD='" & 事業名.Trim & "'") & "'"
+                                                                       "AND CD='" & 事業名.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                             Else
                                 sSql = sSql & ",J0010 = ''"
                             End If
@@ -343,10 +343,10 @@ Partial Public Class FPDCLASSjH30
                                 sSql = sSql & ",'" & If(事業名.Trim <> "", 事業名.Substring(2, 2).Trim, "") & "'"
                                 sSql = sSql & ",'" & If(事業名.Trim <> "", 事業名.Substring(4, 2).Trim, "") & "'"
                                 If w_年度.Trim <> "" And 事業名.Trim <> "" Then
-                                    sSql = sSql & ", '" & Me.Refer("附表事業名", "中名称",
+                                    sSql = sSql & ", '" & Replace(Me.Refer("附表事業名", "中名称",
                                                                    "NENDO='" & 年度 & "' " &
                                                                    "AND 区分=2 " &
-                                                                   "AND CD='" & 事業名.Trim & "'") & "'"
+                                                                   "AND CD='" & 事業名.Trim.Replace("'", "''") & "'"), "'", "''") & "'"
                                 Else
                                     sSql = sSql & ",''"
                                 End If
