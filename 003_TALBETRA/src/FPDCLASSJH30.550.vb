@@ -184,11 +184,11 @@ Partial Public Class FPDCLASSjH30
             ' Code page 932 is Shift-JIS. Every character written is an ASCII digit, sign or
             ' space, so each is one byte, and the character widths below equal the byte widths.
             Dim enc As Encoding = Encoding.GetEncoding(932)
-            ' Append is False, so an existing file at gPATH is overwritten, not extended.
-            wf = New System.IO.StreamWriter(gPATH, False, enc)
             ' OUTCNT counts database rows, not text lines, and the Finally block decides on it
             ' whether to keep the file.
             OUTCNT = 0
+            ' Append is False, so an existing file at gPATH is overwritten, not extended.
+            wf = New System.IO.StreamWriter(gPATH, False, enc)
             ' This reader is disposed in the Finally block on every path.
             SQLRD = dbj.ExecuteSql2(SQL)
             ' With no rows, nothing is written and OUTCNT stays 0, so the Finally block deletes

@@ -221,13 +221,13 @@ Partial Public Class FPDCLASSjH30
             ' written is an ASCII digit, sign or space, so character and byte widths match.
             Dim enc As System.Text.Encoding =
               System.Text.Encoding.GetEncoding(932)
-            ' Passing False overwrites any existing file at gPATH. The file exists from this point
-            ' even if the query then fails.
-            iFs = New System.IO.StreamWriter(gPATH, False, enc)
             ' OUTCNT counts rows written by this call. Each row is three records, so the file has
             ' 3 × OUTCNT lines. The Finally block reads OUTCNT to choose between deleting the file
             ' and adding to JISCNT.
             OUTCNT = 0
+            ' Passing False overwrites any existing file at gPATH. The file exists from this point
+            ' even if the query then fails.
+            iFs = New System.IO.StreamWriter(gPATH, False, enc)
 
             dr = dbj.ExecuteSql2(SQL)
 

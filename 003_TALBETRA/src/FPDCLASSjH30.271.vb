@@ -72,10 +72,10 @@ Partial Public Class FPDCLASSjH30
             ' Code page 932 is Shift_JIS.
             Dim sjisEnc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
 
-            ' False overwrites any existing file at gPATH.
-            FILE_4B = New System.IO.StreamWriter(gPATH, False, sjisEnc)
             ' OUTCNT is reset per call so the Finally block judges only this call's output.
             OUTCNT = 0
+            ' False overwrites any existing file at gPATH.
+            FILE_4B = New System.IO.StreamWriter(gPATH, False, sjisEnc)
 
             jrs = dbj.ExecuteSql2(SQLs)
 

@@ -259,16 +259,15 @@ Partial Public Class FPDCLASSjH30
         Try
             ' Code page 932 is Shift-JIS, the encoding of the whole output file.
             Dim outEnc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
+            OUTCNT = 0
             ' Append is False, so an existing file at gPATH is overwritten. The file is created at
             ' this point even when the query later returns nothing.
             outST = New System.IO.StreamWriter(gPATH, False, outEnc)
 
             '********* １レコード目 *********
 
-            OUTCNT = 0
-
-            ' OUTCNT is cleared just before this call. A query that throws therefore reaches the
-            ' Finally block with OUTCNT at 0, and the freshly created empty file is removed.
+            ' OUTCNT is cleared before the file is opened. A query that throws therefore reaches
+            ' the Finally block with OUTCNT at 0, and the freshly created empty file is removed.
             DR = dbj.ExecuteSql2(mySql)
 
             ' With no rows nothing is written and OUTCNT stays 0, so the Finally block deletes the

@@ -141,14 +141,14 @@ Partial Public Class FPDCLASSjH30
         '-----------------------------------------------------------------------------
         Try
 
+            ' OUTCNT is reset on every call, while JISCNT keeps accumulating across calls.
+            OUTCNT = 0
+
             ' The writer is opened before the query runs. Because append is False, any existing
             ' file at gPATH is emptied even if the query then fails.
             ' Code page 932 is Shift-JIS. Every character written here is ASCII, so each record is
             ' 1024 bytes plus CRLF.
             sw = New System.IO.StreamWriter(gPATH, False, System.Text.Encoding.GetEncoding(932))
-
-            ' OUTCNT is reset on every call, while JISCNT keeps accumulating across calls.
-            OUTCNT = 0
 
             dr = dbj.ExecuteSql2(strSQL)
 

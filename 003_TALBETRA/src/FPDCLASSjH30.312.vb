@@ -146,13 +146,13 @@ Partial Public Class FPDCLASSjH30
 
         Try
 
+            ' Reset on every call so the delete test and the JISCNT addition in Finally cover only
+            ' this file.
+            OUTCNT = 0
             ' Opened in overwrite mode before the query runs, so an earlier file at gPATH is
             ' emptied even when this run finds no rows; Finally then deletes it. Code page 932 is
             ' Shift-JIS.
             sw = New System.IO.StreamWriter(gPATH, False, System.Text.Encoding.GetEncoding(932))
-            ' Reset on every call so the delete test and the JISCNT addition in Finally cover only
-            ' this file.
-            OUTCNT = 0
             objDR = dbj.ExecuteSql2(SQL)
             If objDR.HasRows Then
 

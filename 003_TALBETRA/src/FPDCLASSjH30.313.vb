@@ -104,10 +104,9 @@ Partial Public Class FPDCLASSjH30
             ' Code page 932 is Shift_JIS. Every character written is ASCII, so the character
             ' widths below equal byte widths.
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
-            sw = New System.IO.StreamWriter(gPATH, False, enc)
-
             ' Reset on every call. JISCNT is never reset here and accumulates across calls.
             OUTCNT = 0
+            sw = New System.IO.StreamWriter(gPATH, False, enc)
 
             cnAdo = dbj
             rsAdo = CType(cnAdo.ExecuteSql2(sql), System.Data.Odbc.OdbcDataReader)

@@ -90,9 +90,9 @@ Partial Public Class FPDCLASSjH30
             ' Code page 932 is Shift-JIS. Every byte of the record is an ASCII digit, sign or
             ' space, so character counts equal byte counts.
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
+            OUTCNT = 0
             ' False overwrites any existing file instead of appending.
             sw = New IO.StreamWriter(gPATH, False, enc)
-            OUTCNT = 0
 
             myReader = dbj.ExecuteSql2(strSQL)
 

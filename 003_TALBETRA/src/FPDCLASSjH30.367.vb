@@ -102,10 +102,10 @@ Partial Public Class FPDCLASSjH30
         Try
             ' Code page 932 is Shift-JIS, so a multi-byte character takes two bytes in the file.
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
-            ' False overwrites any existing file at gPATH.
-            sw = New System.IO.StreamWriter(gPATH, False, enc)
             ' Reset before the query so that Finally adds only this call's records.
             OUTCNT = 0
+            ' False overwrites any existing file at gPATH.
+            sw = New System.IO.StreamWriter(gPATH, False, enc)
             dbrJ = dbj.ExecuteSql2(sBUF)
             If dbrJ.HasRows = True Then
                 Do Until dbrJ.Read = False

@@ -111,9 +111,8 @@ Partial Public Class FPDCLASSjH30
 
 
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
-            sw = New System.IO.StreamWriter(gPATH, False, enc)
-
             OUTCNT = 0
+            sw = New System.IO.StreamWriter(gPATH, False, enc)
 
             dr1 = dbj.ExecuteSql2(strsql)
 

@@ -84,11 +84,11 @@ Partial Public Class FPDCLASSjH30
             ' Code page 932 is Shift-JIS. All fields are digits, signs or spaces, so each
             ' character is one byte.
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
-            sw = New System.IO.StreamWriter(gPATH, False, enc)
-
             ' This is reset on every call, because the Finally block uses it to decide whether to
             ' delete the file.
             OUTCNT = 0
+            sw = New System.IO.StreamWriter(gPATH, False, enc)
+
             readTable = dbj.ExecuteSql2(SQLSTR)
 
             If readTable.HasRows Then

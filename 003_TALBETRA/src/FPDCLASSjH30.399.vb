@@ -207,12 +207,11 @@ Partial Public Class FPDCLASSjH30
             'レコードセットの取得
             'データサイズが大きいため、ForwardOnlyモードをつかう
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
+            ' Reset before the query so that the Finally check counts only this call's rows.
+            OUTCNT = 0
             ' Code page 932 is Shift-JIS. False means overwrite, so any previous content at gPATH
             ' is lost as soon as this line runs, even if no rows follow.
             sw = New StreamWriter(gPATH, False, enc)
-
-            ' Reset before the query so that the Finally check counts only this call's rows.
-            OUTCNT = 0
 
             dr = dbj.ExecuteSql2(strSQL)
 

@@ -207,13 +207,13 @@ Partial Public Class FPDCLASSjH30
             ' bytes.
             Dim w_svjis As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
 
+            ' Reset on every call. The Finally block reads it to decide whether the file is kept.
+            OUTCNT = 0
+
             ' Opened with append set to False, so an existing file at gPATH is overwritten. The
             ' file is created before the query runs, which is why the Finally block may have to
             ' delete it.
             Fileout = New System.IO.StreamWriter(gPATH, False, w_svjis)
-
-            ' Reset on every call. The Finally block reads it to decide whether the file is kept.
-            OUTCNT = 0
 
             dbReader = dbj.ExecuteSql2(strSELECT)
             ' With no rows the loop is skipped, OUTCNT stays 0, and the Finally block deletes the

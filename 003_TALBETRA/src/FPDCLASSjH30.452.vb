@@ -192,13 +192,13 @@ Partial Public Class FPDCLASSjH30
             ' Code page 932 is Shift-JIS. Apart from the flag values, everything written is ASCII
             ' digits, signs and spaces, so those parts take one byte per character.
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
+            ' OUTCNT counts database rows, each written as four lines. It is reset on every call
+            ' because the Finally block uses it to decide whether to delete the file.
+            OUTCNT = 0
             ' Opening with append False truncates any existing file at gPATH. The file is created
             ' before the query runs, and the Finally block removes it again when no record was
             ' written.
             fs1 = New System.IO.StreamWriter(gPATH, False, enc)
-            ' OUTCNT counts database rows, each written as four lines. It is reset on every call
-            ' because the Finally block uses it to decide whether to delete the file.
-            OUTCNT = 0
 
             ' データベース処理
             dbDataReader = dbj.ExecuteSql2(SQLSTR)

@@ -197,13 +197,13 @@ Partial Public Class FPDCLASSjH30
         Try
             '①ファイルOpen　ファイルOpen
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
+            ' OUTCNT is reset here because the Finally block bases both the deletion and the
+            ' JISCNT total on it.
+            OUTCNT = 0
             ' The file is created or truncated before the query runs, so an existing file at
             ' gPATH is overwritten even when nothing matches. The Finally block then deletes
             ' it.
             FP = New System.IO.StreamWriter(gPATH, False, enc)
-            ' OUTCNT is reset here because the Finally block bases both the deletion and the
-            ' JISCNT total on it.
-            OUTCNT = 0
             tb1 = CType(dbj.ExecuteSql2(SQLtxt), OdbcDataReader)
             ' With no rows nothing is written and OUTCNT stays 0, so the Finally block deletes
             ' the empty file.

@@ -204,14 +204,13 @@ Partial Public Class FPDCLASSjH30
             ' line break, and all of these are single bytes, so each record is 1024 bytes plus
             ' CRLF.
             Dim JWT As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
+            ' Counts insurers written by this call only; JISCNT keeps the running total across
+            ' calls.
+            OUTCNT = 0
             ' The second argument, False, overwrites any existing file at gPATH. The file is
             ' created before the query runs, which is why the cleanup in Finally must remove it
             ' when nothing is written.
             JWR = New System.IO.StreamWriter(gPATH, False, JWT)
-
-            ' Counts insurers written by this call only; JISCNT keeps the running total across
-            ' calls.
-            OUTCNT = 0
 
             '第一入力情報取得
             dr = dbj.ExecuteSql2(SQL)

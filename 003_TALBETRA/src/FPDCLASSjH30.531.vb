@@ -197,13 +197,13 @@ Partial Public Class FPDCLASSjH30
             ' Every character written is a digit, "-", a space or CR/LF, so character counts equal
             ' byte counts in the file.
             Dim objEncoding As System.Text.Encoding = System.Text.Encoding.GetEncoding(932) '932	ANSI/OEM - 日本語 (シフト JIS)
+            ' OUTCNT counts the rows written by this call, one per insurer and year. Finally uses
+            ' it to choose between deleting the file and adding to JISCNT.
+            OUTCNT = 0
             ' Passing False overwrites any existing file. The file is created before the query
             ' runs, so it exists even when no row matches, and Finally deletes it in that case.
             objStreamWriter = New System.IO.StreamWriter(gPATH, False, objEncoding)
 
-            ' OUTCNT counts the rows written by this call, one per insurer and year. Finally uses
-            ' it to choose between deleting the file and adding to JISCNT.
-            OUTCNT = 0
             WW = dbj.ExecuteSql2(strsql)
 
             ' With no rows the loop is skipped, OUTCNT stays 0, and Finally deletes the file.

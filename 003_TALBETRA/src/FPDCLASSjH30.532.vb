@@ -200,11 +200,11 @@ Partial Public Class FPDCLASSjH30
             ' Code page 932 is Shift-JIS. Every field written is ASCII digits, signs or spaces, so
             ' character counts equal byte counts and the fixed widths hold in the file.
             Dim objEncoding As System.Text.Encoding = System.Text.Encoding.GetEncoding(932) 'Shift-JIS
-            '出力ファイルオープン
-            objPrintWriter = New IO.StreamWriter(gPATH, False, objEncoding)
             ' OUTCNT counts records written by this call only; the Finally block uses it to decide
             ' whether to delete the file.
             OUTCNT = 0
+            '出力ファイルオープン
+            objPrintWriter = New IO.StreamWriter(gPATH, False, objEncoding)
 
             '照会データ
             dataReader = dbj.ExecuteSql2(SQL)

@@ -189,13 +189,12 @@ Partial Public Class FPDCLASSjH30
             ' Code page 932 is Shift-JIS. Every character written is an ASCII digit, sign or
             ' space, so each 1024-character record is also 1024 bytes, followed by CR LF.
             Dim cEnc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
-            ' The file is opened before the query runs, and an existing file is overwritten. It
-            ' therefore exists even when no row qualifies, and Finally decides whether to keep it.
-            objFile = New IO.StreamWriter(gPATH, False, cEnc) '書き込むファイルが既に存在している場合は、上書きする
-
             ' Counts the rows of this call only. Finally reads it to choose between deleting the
             ' file and adding to JISCNT.
             OUTCNT = 0
+            ' The file is opened before the query runs, and an existing file is overwritten. It
+            ' therefore exists even when no row qualifies, and Finally decides whether to keep it.
+            objFile = New IO.StreamWriter(gPATH, False, cEnc) '書き込むファイルが既に存在している場合は、上書きする
 
             objDR = dbj.ExecuteSql2(SQLtxt)
             ' With no rows nothing is written and OUTCNT stays 0, so Finally deletes the empty

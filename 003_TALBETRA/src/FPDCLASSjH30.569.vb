@@ -220,11 +220,11 @@ Partial Public Class FPDCLASSjH30
         Try
             ' JIS-SJIS変換テーブル
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
-            ' ファイルオープン (BOMなし)
-            writer = New System.IO.StreamWriter(gPATH, False, enc)
             ' Reset before the query runs so that Finally judges this call alone. If anything
             ' throws before the first Write, the count stays 0 and the file is removed.
             OUTCNT = 0
+            ' ファイルオープン (BOMなし)
+            writer = New System.IO.StreamWriter(gPATH, False, enc)
             '統計表データ事業所テーブル
             SelKIHON = dbj.ExecuteSql2(strSQL)
             ' 実行

@@ -172,13 +172,13 @@ Partial Public Class FPDCLASSjH30
         Dim outf As System.IO.StreamWriter = Nothing
         Try
             Dim enc = System.Text.Encoding.GetEncoding(932)
+            ' OUTCNT counts result rows, not lines; the file holds 3 × OUTCNT lines. For example,
+            ' 5 rows give 15 lines and 5 × 3 × 1026 = 15,390 bytes with CRLF line ends.
+            OUTCNT = 0
             ' Opening with append set to False replaces any existing file at gPATH. Code page 932
             ' is Shift-JIS. Every character written is a digit, sign or space, so one character is
             ' one byte.
             outf = New System.IO.StreamWriter(gPATH, False, enc)
-            ' OUTCNT counts result rows, not lines; the file holds 3 × OUTCNT lines. For example,
-            ' 5 rows give 15 lines and 5 × 3 × 1026 = 15,390 bytes with CRLF line ends.
-            OUTCNT = 0
 
             MyReader = dbj.ExecuteSql2(SQLStr)
             ' With no rows nothing is written, and the Finally block deletes the empty file.

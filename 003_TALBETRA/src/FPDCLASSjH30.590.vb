@@ -186,13 +186,12 @@ Partial Public Class FPDCLASSjH30
             Dim enc As System.Text.Encoding
             enc = System.Text.Encoding.GetEncoding(932)  'Shift Jis
 
-            ' Passing False truncates any existing file at gPATH. The file exists from this point
-            ' on, even if the query then fails.
-            writer = New System.IO.StreamWriter(gPATH, False, enc)
-
             ' The counter is reset before the query so that the Finally block judges only this
             ' call. If ExecuteSql2 throws, the count is still 0 and the empty file is removed.
             OUTCNT = 0
+            ' Passing False truncates any existing file at gPATH. The file exists from this point
+            ' on, even if the query then fails.
+            writer = New System.IO.StreamWriter(gPATH, False, enc)
 
             OdbcDR = dbj.ExecuteSql2(SQL)
 

@@ -206,13 +206,13 @@ Partial Public Class FPDCLASSjH30
         Dim objstreamWriter As System.IO.StreamWriter = Nothing
         Try
 
-            ' The file is opened before the query and overwritten, not appended. Any earlier file
-            ' at gPATH is therefore lost even when no row is found. Code page 932 is Shift_JIS.
-            objstreamWriter = New System.IO.StreamWriter(gPATH, False, System.Text.Encoding.GetEncoding(932))
-
             ' Reset before any row is read, because the Finally block uses this count to decide
             ' whether to delete the file.
             OUTCNT = 0
+
+            ' The file is opened before the query and overwritten, not appended. Any earlier file
+            ' at gPATH is therefore lost even when no row is found. Code page 932 is Shift_JIS.
+            objstreamWriter = New System.IO.StreamWriter(gPATH, False, System.Text.Encoding.GetEncoding(932))
 
             objrs = dbj.ExecuteSql2(strsql)
 

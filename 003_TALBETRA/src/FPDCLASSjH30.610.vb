@@ -219,12 +219,12 @@ Partial Public Class FPDCLASSjH30
             ' Code page 932 is Shift-JIS. Every character written is ASCII, so each 1024-character
             ' record is also 1024 bytes in the file.
             Dim enc As Encoding = Encoding.GetEncoding(932)
-            ' Append is False, so an existing file at gPATH is overwritten.
-            sw = New StreamWriter(gPATH, False, enc)
-
             ' OUTCNT counts source rows written by this call. The Finally block reads it to decide
             ' between deleting the file and adding to JISCNT.
             OUTCNT = 0
+            ' Append is False, so an existing file at gPATH is overwritten.
+            sw = New StreamWriter(gPATH, False, enc)
+
             rs = dbj.ExecuteSql2(strSQL)
             Dim strSEIKYU_DATE As Date
 

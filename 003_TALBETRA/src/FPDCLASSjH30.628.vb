@@ -188,12 +188,12 @@ Partial Public Class FPDCLASSjH30
             ' Code page 932 is Shift_JIS. Every character written is ASCII (digits, '-', spaces),
             ' so each record is 1024 bytes as well as 1024 characters.
             Dim e As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
-            '出力用にファイルを開く
-            sw = New System.IO.StreamWriter(gPATH, False, e)
             ' OUTCNT is reset here and decides in Finally whether the file is deleted. It counts
             ' insurer-year rows, and each row produces three lines, so the file holds 3 × OUTCNT
-            ' lines. The writer above overwrites any existing file at gPATH.
+            ' lines. The writer below overwrites any existing file at gPATH.
             OUTCNT = 0
+            '出力用にファイルを開く
+            sw = New System.IO.StreamWriter(gPATH, False, e)
             'SQL実行
             SR = dbj.ExecuteSql2(SQL)
             ' With no rows nothing is written and OUTCNT stays 0, so the empty file is deleted in

@@ -185,12 +185,11 @@ Partial Public Class FPDCLASSjH30
             ' each one byte in Shift-JIS, so the character widths above equal byte widths.
             Dim sjisEnc As System.Text.Encoding =
                 System.Text.Encoding.GetEncoding(932)
-            ' False overwrites any existing file at gPATH instead of appending to it.
-            sw = New IO.StreamWriter(gPATH, False, sjisEnc)
-
             ' OUTCNT is reset here but shared outside this method. Its value after the loop
             ' decides both the deletion in Finally and what is added to JISCNT.
             OUTCNT = 0
+            ' False overwrites any existing file at gPATH instead of appending to it.
+            sw = New IO.StreamWriter(gPATH, False, sjisEnc)
 
 
             '選択された都道府県，保険者の月報データをすべて出力する

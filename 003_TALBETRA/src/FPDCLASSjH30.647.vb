@@ -176,12 +176,11 @@ Partial Public Class FPDCLASSjH30
             ' Code page 932 is Shift-JIS. Only digits, spaces, "-" and CR LF are written, so each
             ' character is one byte and each record is 1026 bytes with its line break.
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
+            ' Reset before the query so that the check in Finally sees only this run's rows.
+            OUTCNT = 0
             ' Any existing file at gPATH is overwritten, not appended to. The file is created
             ' before the query runs, so it exists even when no row comes back.
             strstream = New System.IO.StreamWriter(gPATH, False, enc)
-
-            ' Reset before the query so that the check in Finally sees only this run's rows.
-            OUTCNT = 0
 
             reader = dbj.ExecuteSql2(strSQL)
             ' With no rows, the file stays empty and Finally deletes it.

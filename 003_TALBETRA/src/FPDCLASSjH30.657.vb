@@ -233,15 +233,14 @@ Partial Public Class FPDCLASSjH30
             ' space or CRLF, so each takes one byte and the character widths below equal byte
             ' widths.
             Dim ENCODE As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
-            ' Append is False, so any file already at gPATH is replaced. The file is created
-            ' before the query runs, so an earlier export at the same path is lost even when this
-            ' run writes nothing.
-            Outf = New System.IO.StreamWriter(gPATH, False, ENCODE)
-
             ' OUTCNT counts the insurer-year rows written by this call. The Finally block uses it
             ' to choose between deleting the file and adding to JISCNT, so it must be reset before
             ' any row is read.
             OUTCNT = 0
+            ' Append is False, so any file already at gPATH is replaced. The file is created
+            ' before the query runs, so an earlier export at the same path is lost even when this
+            ' run writes nothing.
+            Outf = New System.IO.StreamWriter(gPATH, False, ENCODE)
 
             'データが１件も出力されない時はファイルを削除する
 

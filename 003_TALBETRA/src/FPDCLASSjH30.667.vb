@@ -165,12 +165,11 @@ Partial Public Class FPDCLASSjH30
             ' 1024-character line is also 1024 bytes.
             Dim enc As Encoding = _
                 System.Text.Encoding.GetEncoding(932)
-            ' Append is False, so an existing file at gPATH is overwritten rather than extended.
-            file = New StreamWriter(gPATH, False, enc)
-
             ' OUTCNT counts rows, not lines, and is reset on every call. The Finally block depends
             ' on it to choose between deleting the file and adding to JISCNT.
             OUTCNT = 0
+            ' Append is False, so an existing file at gPATH is overwritten rather than extended.
+            file = New StreamWriter(gPATH, False, enc)
 
             datareadlogin = dbj.ExecuteSql2(strSQL) 'sqlの実行
 

@@ -185,9 +185,9 @@ Partial Public Class FPDCLASSjH30
             SJIS = System.Text.Encoding.GetEncoding(932)
             '1 create row data
 
+            OUTCNT = 0
             OutBF = New System.IO.StreamWriter(gPATH, False, SJIS)
 
-            OUTCNT = 0
             dr = dbj.ExecuteSql2(tmpSQL)
 
             If dr.HasRows Then

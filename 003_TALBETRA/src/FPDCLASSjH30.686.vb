@@ -234,13 +234,12 @@ Partial Public Class FPDCLASSjH30
             ' Code page 932 is Shift-JIS. Everything written is digits, spaces, "-" and CRLF,
             ' which are one byte each in it, so the 1024-character width is also 1024 bytes.
             Encode = System.Text.Encoding.GetEncoding(932)
+            ' OUTCNT counts insurer rows for this call only; three lines are written per count.
+            OUTCNT = 0
             ' Passing False overwrites any existing file at gPATH. The file is created before the
             ' query runs, so it exists even when no rows match, and the Finally block removes it
             ' in that case.
             writer = New System.IO.StreamWriter(gPATH, False, Encode)
-
-            ' OUTCNT counts insurer rows for this call only; three lines are written per count.
-            OUTCNT = 0
 
             RS = dbj.ExecuteSql2(SQLtxt)
 

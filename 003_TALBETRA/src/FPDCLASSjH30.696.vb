@@ -194,14 +194,14 @@ Partial Public Class FPDCLASSjH30
             ' spaces written here.
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
 
+            ' OUTCNT is reset for this call. The Finally block uses it to decide whether to delete
+            ' the file or add it to JISCNT.
+            OUTCNT = 0
+
             ' Passing False overwrites any existing file at gPATH. The file is created before the
             ' query runs, so it exists even when no rows come back; the Finally block removes it
             ' in that case.
             sw = New System.IO.StreamWriter(gPATH, False, enc)
-
-            ' OUTCNT is reset for this call. The Finally block uses it to decide whether to delete
-            ' the file or add it to JISCNT.
-            OUTCNT = 0
 
             dr = dbj.ExecuteSql2(SQLtxt)
 

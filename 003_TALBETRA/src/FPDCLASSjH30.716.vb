@@ -214,12 +214,11 @@ Partial Public Class FPDCLASSjH30
             ' 1024-character record is also 1024 bytes as long as the flags stay single-byte.
             Dim enc As Encoding = Encoding.GetEncoding(932)
 
-            ' False overwrites any existing file at gPATH.
-            objSWrite = New IO.StreamWriter(gPATH, False, enc)
-
             ' This is reset before the query so the finally block judges only this call's rows. It
             ' counts database rows, and each row is written as four records.
             OUTCNT = 0
+            ' False overwrites any existing file at gPATH.
+            objSWrite = New IO.StreamWriter(gPATH, False, enc)
 
             dcReader = dbj.ExecuteSql2(strSQL)
             ' With no rows, the empty file is closed and then deleted in the finally block.

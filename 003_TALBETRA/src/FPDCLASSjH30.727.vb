@@ -156,8 +156,8 @@ Partial Public Class FPDCLASSjH30
         Dim sw As StreamWriter = Nothing
         Try
             Dim enc As Encoding = System.Text.UTF8Encoding.GetEncoding(932)
-            sw = New StreamWriter(gPATH, False, enc)
             OUTCNT = 0
+            sw = New StreamWriter(gPATH, False, enc)
             DR01 = dbj.ExecuteSql2(w_SQL)
             If DR01.HasRows Then
                 Do While DR01.Read

@@ -196,12 +196,12 @@ Partial Public Class FPDCLASSjH30
             ' space or CRLF, so each 1024-character record is also 1024 bytes plus the line break.
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
 
-            ' Passing False overwrites any existing file at gPATH.
-            bf = New System.IO.StreamWriter(gPATH, False, enc)
-
             ' OUTCNT counts the insurer-year rows written by this call. The Finally block reads it
             ' to decide whether to delete the file.
             OUTCNT = 0
+
+            ' Passing False overwrites any existing file at gPATH.
+            bf = New System.IO.StreamWriter(gPATH, False, enc)
 
             rsQuery = dbj.ExecuteSql2(strSQL)
 

@@ -215,14 +215,14 @@ Partial Public Class FPDCLASSjH30
             ' テキストファイルオープン（住民票等移管に係るファイル）
             '----------------------------------------------------------
             Dim SjutfLsuwrite As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
+            ' This is the per-call row count. Finally uses it to choose between deleting the file
+            ' and adding to JISCNT.
+            OUTCNT = 0
             ' Code page 932 is Shift-JIS. Every character written is an ASCII digit, sign, space
             ' or CR LF, so each takes one byte and a 1024-character record is 1024 bytes. The
             ' False argument overwrites any existing file at gPATH. The file is created before the
             ' query runs, so it exists even when no rows are found.
             sw = New System.IO.StreamWriter(gPATH, False, SjutfLsuwrite)
-            ' This is the per-call row count. Finally uses it to choose between deleting the file
-            ' and adding to JISCNT.
-            OUTCNT = 0
             '----------------------------------------------------------
             ' SQL文の実行
             '----------------------------------------------------------

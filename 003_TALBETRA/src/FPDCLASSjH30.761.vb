@@ -173,13 +173,12 @@ Partial Public Class FPDCLASSjH30
             ' or line break, so each takes one byte and the 1024-character records are also 1024
             ' bytes plus the line break.
             Dim enc As Encoding = Encoding.GetEncoding(932)
-            ' With append set to False an existing file at gPATH is replaced, so an earlier export
-            ' there is lost even when this run writes nothing.
-            objWriter = New System.IO.StreamWriter(gPATH, False, enc)
-
             ' Reset before the query so the Finally block sees only this run's rows; a query
             ' failure leaves it at 0 and the empty file is deleted.
             OUTCNT = 0
+            ' With append set to False an existing file at gPATH is replaced, so an earlier export
+            ' there is lost even when this run writes nothing.
+            objWriter = New System.IO.StreamWriter(gPATH, False, enc)
 
 
             dbReader = dbj.ExecuteSql2(strSQL)

@@ -185,11 +185,11 @@ Partial Public Class FPDCLASSjH30
             ' SJISで書き込む
             Dim sjisEnc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
 
-            ' 書き込むファイルが既に存在している場合は、上書きする
-            angcsv = New System.IO.StreamWriter(gPATH, False, sjisEnc)
-
             ' OUTCNT counts source rows, not lines: 8 rows produce 24 lines and add 8 to JISCNT.
             OUTCNT = 0
+
+            ' 書き込むファイルが既に存在している場合は、上書きする
+            angcsv = New System.IO.StreamWriter(gPATH, False, sjisEnc)
 
             ' SQL実行
             readODBC = dbj.ExecuteSql2(SQL1)

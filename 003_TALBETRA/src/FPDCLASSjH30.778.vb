@@ -108,6 +108,10 @@ Partial Public Class FPDCLASSjH30
             Dim sjisEnc As Encoding =
                 Encoding.GetEncoding(932)
 
+            ' OUTCNT counts the lines of this call only. JISCNT keeps the total across calls and
+            ' is never reset here.
+            OUTCNT = 0
+
             ' The file is created, or emptied, before the query runs, so it exists even when no
             ' row matches. The Finally block depends on this when it deletes an empty result.
             objFileStrm = New StreamWriter(
@@ -115,9 +119,6 @@ Partial Public Class FPDCLASSjH30
                    False,   '上書き(False),追加(True)
                  sjisEnc)
 
-            ' OUTCNT counts the lines of this call only. JISCNT keeps the total across calls and
-            ' is never reset here.
-            OUTCNT = 0
             rhd = dbj.ExecuteSql2(sSQL)
 
             ' With no rows the loop is skipped, and the Finally block deletes the empty file.

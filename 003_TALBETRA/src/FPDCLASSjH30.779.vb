@@ -93,10 +93,9 @@ Partial Public Class FPDCLASSjH30
         Try
             Const ENC_Windows_31J As Integer = 932
             Dim objEncoding As Encoding = System.Text.Encoding.GetEncoding(ENC_Windows_31J)
-            hfile = New StreamWriter(gPATH, False, objEncoding)
-
             '件数初期化
             OUTCNT = 0
+            hfile = New StreamWriter(gPATH, False, objEncoding)
 
             dbReader = CType(dbj.ExecuteSql2(strSQL), OdbcDataReader)
             '該当データあり

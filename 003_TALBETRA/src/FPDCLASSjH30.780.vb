@@ -65,11 +65,10 @@ Partial Public Class FPDCLASSjH30
             ' Every character written is an ASCII digit, sign or space, so character widths equal
             ' byte widths in code page 932.
             Dim enc As Encoding = Encoding.GetEncoding(932)                                'エンコード cp932
-            ' False overwrites any existing file at gPATH.
-            Fs = New IO.StreamWriter(gPATH, False, enc)     '出力ファイル
-
             ' Reset on every call so the Finally check counts only the records of this call.
             OUTCNT = 0
+            ' False overwrites any existing file at gPATH.
+            Fs = New IO.StreamWriter(gPATH, False, enc)     '出力ファイル
 
             dbReader = dbj.ExecuteSql2(strSQL)
 

@@ -76,15 +76,14 @@ Partial Public Class FPDCLASSjH30
         Try
             ' Code page 932 is Shift-JIS.
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
+            ' The count is reset before the query, so the cleanup below judges only this call's
+            ' output.
+            OUTCNT = 0
             ' False overwrites any existing file at gPATH.
             outFile = New System.IO.StreamWriter(gPATH, False, enc)
 
             Dim 和年度 As Date
             Dim HCD As String
-
-            ' The count is reset before the query, so the cleanup below judges only this call's
-            ' output.
-            OUTCNT = 0
 
             cmd = dbj.ExecuteSql2(SQL)
 

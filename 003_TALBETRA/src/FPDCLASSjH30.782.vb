@@ -97,11 +97,11 @@ Partial Public Class FPDCLASSjH30
         Try
             ' Code page 932 is Shift_JIS.
             Dim fileEncoding As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
-            ' False overwrites any existing file at gPATH.
-            DJOY09005_sw = New StreamWriter(gPATH, False, fileEncoding)
             ' OUTCNT counts lines for this call only. JISCNT is never reset here, so it keeps a
             ' total across calls.
             OUTCNT = 0
+            ' False overwrites any existing file at gPATH.
+            DJOY09005_sw = New StreamWriter(gPATH, False, fileEncoding)
 
             DJOY09005_rs = dbj.ExecuteSql2(torikomi)
             ' With no rows the file is still created empty, and the Finally block then deletes it.

@@ -121,11 +121,11 @@ Partial Public Class FPDCLASSjH30
 			' Code page 932 is Shift-JIS. Passing False overwrites any earlier file at gPATH.
 			Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
 
-			sw = New System.IO.StreamWriter(gPATH, False, enc)
-
 			' This must stay ahead of the read loop, because the Finally block deletes the file
 			' while this is still 0.
 			OUTCNT = 0
+
+			sw = New System.IO.StreamWriter(gPATH, False, enc)
 
 			T1Reader = dbj.ExecuteSql2(T1SQL)
 			If T1Reader.HasRows Then

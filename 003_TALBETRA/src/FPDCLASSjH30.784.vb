@@ -82,12 +82,12 @@ Partial Public Class FPDCLASSjH30
         Dim sw1 As StreamWriter = Nothing
         Try
             Dim enc As Encoding = Encoding.GetEncoding(932)
+            ' Reset before the query so that Finally sees only this call's count.
+            OUTCNT = 0
             ' Overwrites any existing file, using Shift-JIS (code page 932). The file exists
             ' before the query runs, so an empty result leaves an empty file for Finally to
             ' remove.
             sw1 = New StreamWriter(gPATH, False, enc)
-            ' Reset before the query so that Finally sees only this call's count.
-            OUTCNT = 0
 
             'クエリー実行
             dataReader = dbj.ExecuteSql2(SQL)

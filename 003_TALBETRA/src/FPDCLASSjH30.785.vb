@@ -75,12 +75,12 @@ Partial Public Class FPDCLASSjH30
         Dim sr As System.IO.StreamWriter = Nothing
         Try
             Dim e As Encoding = Encoding.GetEncoding(932)
+            ' This is reset per call so that the zero test in Finally reflects only this export.
+            OUTCNT = 0
             ' Append is False, so an existing file at gPATH is overwritten. Code page 932 is
             ' Shift-JIS, and every character written here is single-byte ASCII, so the character
             ' widths equal the byte widths.
             sr = New System.IO.StreamWriter(gPATH, False, e)
-            ' This is reset per call so that the zero test in Finally reflects only this export.
-            OUTCNT = 0
             dr = dbj.ExecuteSql2(SQL)
             If dr.HasRows Then
                 While dr.Read()

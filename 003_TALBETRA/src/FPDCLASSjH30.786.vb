@@ -89,13 +89,12 @@ Partial Public Class FPDCLASSjH30
         Dim SR As StreamWriter = Nothing
         Try
             Dim myEncoding As Encoding = Encoding.GetEncoding(932)
-            ' Code page 932 is Shift-JIS, and False overwrites any earlier file at gPATH. Every
-            ' character written is ASCII, so character counts equal byte widths.
-            SR = New StreamWriter(gPATH, False, myEncoding)
-
             ' This is reset before the query, so Finally judges only this call's rows. If the
             ' query fails, the count stays 0 and the new file is deleted.
             OUTCNT = 0
+            ' Code page 932 is Shift-JIS, and False overwrites any earlier file at gPATH. Every
+            ' character written is ASCII, so character counts equal byte widths.
+            SR = New StreamWriter(gPATH, False, myEncoding)
 
             reader = dbj.ExecuteSql2(strSQL)
 

@@ -68,11 +68,10 @@ Partial Public Class FPDCLASSjH30
         Dim fs1 As System.IO.StreamWriter = Nothing
         Try
             Dim sjis As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
+            OUTCNT = 0
             fs1 = New System.IO.StreamWriter(gPATH, False, sjis)
 
             'データレーダへカーソルセット
-            OUTCNT = 0
-
             RS1 = dbj.ExecuteSql2(SqlString)
             If RS1.HasRows Then
 

@@ -84,9 +84,8 @@ Partial Public Class FPDCLASSjH30
 
             'SJISでファイルを作成
             Dim enc As Encoding = Encoding.GetEncoding(932)
-            sw = New StreamWriter(gPATH, False, enc)
-
             OUTCNT = 0
+            sw = New StreamWriter(gPATH, False, enc)
 
             readRecs2 = dbj.ExecuteSql2(s)
             If readRecs2.HasRows = True Then

@@ -85,9 +85,9 @@ Partial Public Class FPDCLASSjH30
         DJOY2100 = False
         Dim sw As StreamWriter = Nothing
         Try
+            OUTCNT = 0
             ' Code page 932 is Shift_JIS; False overwrites any existing file at gPATH.
             sw = New StreamWriter(gPATH, False, GetEncoding(932))
-            OUTCNT = 0
             objrs = dbj.ExecuteSql2(mySQL)
             If objrs.HasRows Then
                 'データあり。

@@ -213,15 +213,14 @@ Partial Public Class FPDCLASSjH30
         Try
             ' 出力用のストリーム(ファイル)をオープンする
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
-            ' Code page 932 is Shift-JIS. Passing False overwrites any earlier file at gPATH.
-            ' Every character written is an ASCII digit, space, "-" or CR-LF, so each record is
-            ' 1,024 bytes followed by CR-LF.
-            sw = New StreamWriter(gPATH, False, enc)
-
             ' OUTCNT counts database rows, one for each six-record block, not lines. It must be
             ' zero before the first read, because the Finally block takes zero to mean nothing was
             ' written.
             OUTCNT = 0
+            ' Code page 932 is Shift-JIS. Passing False overwrites any earlier file at gPATH.
+            ' Every character written is an ASCII digit, space, "-" or CR-LF, so each record is
+            ' 1,024 bytes followed by CR-LF.
+            sw = New StreamWriter(gPATH, False, enc)
 
             dr = dbj.ExecuteSql2(SQLSTR)
             ' With no rows the loop is skipped and the empty file is closed, then deleted in

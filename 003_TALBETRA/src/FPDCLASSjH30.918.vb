@@ -188,15 +188,14 @@ Partial Public Class FPDCLASSjH30
         Try
             'ファイルオープン
             Dim enc As Encoding = System.Text.Encoding.GetEncoding(932)
+            'OUTCNTｸﾘｱ
+            OUTCNT = 0
             ' Code page 932 is Shift-JIS. Every character written here is ASCII, so each
             ' character takes one byte.
             ' Append is False, so an existing file at gPATH is overwritten. The file is
             ' created before the query runs, which is why an empty result still leaves a file
             ' for the Finally block to delete.
             sw = New StreamWriter(gPATH, False, enc)
-
-            'OUTCNTｸﾘｱ
-            OUTCNT = 0
 
             ' r is assigned before any row is read, so the Finally block can dispose it even
             ' when a later step fails.

@@ -155,11 +155,11 @@ Partial Public Class FPDCLASSjH30
             ' Code page 932 is Shift-JIS. Every character written is ASCII, so the character
             ' counts below equal the byte widths in the file.
             Dim sjis As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
+            ' This counts insurer rows, not lines, because each row produces six records.
+            OUTCNT = 0
             ' The file is opened before the query runs, so it exists even when nothing matches,
             ' and the Finally block then removes it. False overwrites an existing file.
             objStreamWriter = New StreamWriter(gPATH, False, sjis)
-            ' This counts insurer rows, not lines, because each row produces six records.
-            OUTCNT = 0
             objcmd = dbj.ExecuteSql2(strSQL)
             ' No matching row leaves OUTCNT at 0, and the Finally block deletes the empty file.
             If objcmd.HasRows Then

@@ -178,14 +178,13 @@ Partial Public Class FPDCLASSjH30
             ' Code page 932 is Shift-JIS. Every character written is ASCII (digits, "-", spaces,
             ' CRLF), so each record is also 1024 bytes.
             Dim utf As Encoding = System.Text.Encoding.GetEncoding(932)
+            OUTCNT = 0
             ' Append is False, so an existing file at gPATH is replaced even if this run ends up
             ' writing nothing.
             writer = _
              New StreamWriter(gPATH, False, utf)
 
             'レコードセットする
-            OUTCNT = 0
-
             ' OUTCNT is zeroed before the query runs, so a failure in ExecuteSql2 or in the first
             ' row leaves zero for the Finally block, which then deletes the file.
             rs = dbj.ExecuteSql2(SQL)

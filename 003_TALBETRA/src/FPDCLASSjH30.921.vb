@@ -137,11 +137,11 @@ Partial Public Class FPDCLASSjH30
             ' Code page 932 is Shift-JIS. Every field written is ASCII digits, signs or spaces, so
             ' each character is one byte and the widths above are byte widths.
             Dim sjis As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
+            ' OUTCNT is reset here so that Finally judges and adds only this run's rows.
+            OUTCNT = 0
             ' The file is overwritten, not appended, and it is created before the query runs. If
             ' no row is written, Finally deletes it.
             sw = New System.IO.StreamWriter(gPATH, False, sjis)
-            ' OUTCNT is reset here so that Finally judges and adds only this run's rows.
-            OUTCNT = 0
             rs = dbj.ExecuteSql2(MySQL)
             ' With no rows the loop is skipped and an empty file is closed, and Finally then
             ' deletes it.

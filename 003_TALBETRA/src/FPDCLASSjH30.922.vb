@@ -98,10 +98,10 @@ Partial Public Class FPDCLASSjH30
         Dim sw As System.IO.StreamWriter = Nothing
         Try
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932) 'Shift JIS
+            OUTCNT = 0
             ' Append is False, so an existing file is overwritten even when no rows follow.
             sw = New System.IO.StreamWriter(gPATH, False, enc)
 
-            OUTCNT = 0
             readJY12 = dbj.ExecuteSql2(strSQL)
 
             If readJY12.HasRows Then

@@ -137,12 +137,12 @@ Partial Public Class FPDCLASSjH30
             ' Code page 932 is Shift-JIS. The column positions in the trailing comments assume
             ' this encoding.
             Dim enc As Encoding = GetEncoding(932)
-            '★ファイルの書込み
-            sw = New StreamWriter(gPATH, False, enc)
-
             ' OUTCNT is cleared before anything can fail, because Finally uses it to decide
             ' whether to delete the file or add to JISCNT.
             OUTCNT = 0
+            '★ファイルの書込み
+            sw = New StreamWriter(gPATH, False, enc)
+
             RS1 = dbj.ExecuteSql2(strSQL)
             ' With no rows the writer has still created an empty file. Finally removes it because
             ' OUTCNT stays 0.

@@ -75,11 +75,11 @@ Partial Public Class FPDCLASSjH30
             ' Code page 932 is Shift_JIS. Every character written is an ASCII digit, sign or
             ' space, so the byte width equals the character width counted above.
             Enc = System.Text.Encoding.GetEncoding(932)
-            ' False overwrites any existing file at gPATH.
-            SWj = New System.IO.StreamWriter(gPATH, False, Enc)
             ' The count is reset per call because the Finally block decides from it whether to
             ' delete the file.
             OUTCNT = 0
+            ' False overwrites any existing file at gPATH.
+            SWj = New System.IO.StreamWriter(gPATH, False, Enc)
             rs = dbj.ExecuteSql2(strSQL)
             Dim 保険者番号 As String
             Dim 新保険者番号 As String
