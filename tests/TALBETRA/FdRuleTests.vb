@@ -191,4 +191,23 @@ Public Class FdRuleTests
         Assert.Equal({"0000000000005", "1234567890", "0000000000111"}, {rd.JISYFDW2(78, 0), rd.JISYFDW2(8, 0), rd.JISYFDW2(9, 0)})
     End Sub
 
+    ''' <summary>様式（DJOY060313）：JISY07032 に行がない保険者も、J2191 を 0 として書き出す（TCD 67）</summary>
+    <Fact>
+    Public Sub 様式JISY07032の行がなくても0で書き出す()
+        For Each t As String In {"保険者マスタ", "報告マスタ", "JISY07031", "JISY07032"}
+            TestDb.Exec("DELETE FROM " & t & " WHERE TCD = 67 AND HCD = 104")
+        Next
+        TestDb.Exec("INSERT INTO 保険者マスタ (TCD, HCD, HNM, TNM, DIV) VALUES (67, 104, ?, ?, 1)", "テスト市", "テスト県")
+        TestDb.Exec("INSERT INTO 報告マスタ (TCD, HCD, J_FPD) VALUES (67, 104, 1)")
+        TestDb.Exec("INSERT INTO JISY07031 (NENDO, TCD, HCD, DIV) VALUES ('2022/04/01', 67, 104, 0)")
+        Dim fd As New FPDCLASSjH30
+        fd.Open("kokuho")
+        Try
+            Assert.True(fd.DJOY060313("2022/04/01", "2022/04/01", "67", "104"))
+            Assert.Equal("0000000000000", fd.JISYFDW(83, fd.OUTCNT))
+        Finally
+            fd.Close()
+        End Try
+    End Sub
+
 End Class
