@@ -127,6 +127,8 @@ Partial Public Class FPDCLASSjH30
                             WkCol(6) = SQLcmd2("t1_J3509")
                         End If
                     End If
+                    SQLcmd2.Dispose()
+                    SQLcmd2 = Nothing
 
 
                     'データ化計算
@@ -194,6 +196,9 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             Throw New Exception("DJOY07016F09 " + ex.Message, ex)
         Finally
+            If SQLcmd2 IsNot Nothing Then
+                SQLcmd2.Dispose()
+            End If
             If SQLcmd IsNot Nothing Then
                 SQLcmd.Dispose()
             End If
