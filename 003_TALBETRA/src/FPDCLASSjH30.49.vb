@@ -37,7 +37,7 @@ Partial Public Class FPDCLASSjH30
 
             reader.Close()
             ' Only CRLF separates lines. A trailing CRLF leaves a final empty element, which both
-            ' passes skip or stop at.
+            ' passes skip.
             VBparts = Split(tempData1, vbCrLf) '行に分割する
 
             NA = 0
@@ -79,9 +79,8 @@ Partial Public Class FPDCLASSjH30
             For ia = 0 To VBparts.Length - 1
                 Select Case VBparts(ia) <> ""
                     Case False
-                        ' Reading stops at the first empty line, so lines after a blank one are
-                        ' never stored.
-                        Exit For
+                        ' Empty lines are skipped, including the one a final CRLF leaves.
+                        Continue For
                 End Select
                 XR = VBparts(ia)
                 ' "実際の文字列"
@@ -108,7 +107,7 @@ Partial Public Class FPDCLASSjH30
                         'レコード種別単位で異なる変数
                         JISYFDW2(8, rsu + num) = XR.Substring(100, 13).TrimEnd
                         ' Fields 8 to 32 are only trimmed, without the character stripping applied
-                        ' to fields 0 to 6. A line needs at least 425 characters.
+                        ' to fields 0 to 6. A line needs at least 425 bytes.
                         JISYFDW2(9, rsu + num) = XR.Substring(113, 13).TrimEnd
                         JISYFDW2(10, rsu + num) = XR.Substring(126, 13).TrimEnd
                         JISYFDW2(11, rsu + num) = XR.Substring(139, 13).TrimEnd
@@ -136,7 +135,7 @@ Partial Public Class FPDCLASSjH30
                 End Select
             Next
 
-            ' If the first line is empty, rsu stays -1 and the result is False, although the table
+            ' If no record is stored, rsu stays -1 and the result is False, although the table
             ' was already enlarged.
             If rsu >= 0 Then DJIY06011104 = True
             Exit Try ' 正しく終了した場合
