@@ -56,6 +56,9 @@ Partial Public Class FPDCLASSjH30
                     rdata2 = dbj.ExecuteSql2(保険者別蓄計取得内容)
 
                     Dim qFPDtheela() As String = New String(60) {}
+                    For Each k0 As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+                        qFPDtheela(k0) = "0"
+                    Next
                     If rdata2.HasRows AndAlso rdata2.Read() Then
                         If IsDBNull(rdata2("t1_J0001")) = False Then qFPDtheela(0) = rdata2("t1_J0001")
                         If IsDBNull(rdata2("t1_J0011")) = False Then qFPDtheela(1) = rdata2("t1_J0011")
