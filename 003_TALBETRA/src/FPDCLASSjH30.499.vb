@@ -87,8 +87,8 @@ Partial Public Class FPDCLASSjH30
                     cn3 = dbj.ExecuteSql2(全ーSQL2)
 
                     ' When no JISY08KF722 row matches, or a column is null, the matching entry
-                    ' stays Nothing. Slot 8 is never filled.
-                    Dim 該当者数() As String = New String(8) {}
+                    ' stays "0". Slot 8 is never filled.
+                    Dim 該当者数() As String = New String(8) {"0", "0", "0", "0", "0", "0", "0", "0", "0"}
 
                     If cn3.HasRows = True Then
                         ' Only the first matching row is read.
