@@ -63,7 +63,7 @@ Partial Public Class FPDCLASSjH30
             If r9.HasRows = True Then
                 While r9.Read()
                     '============================================
-                    Dim wvalues(7) As String
+                    Dim wvalues() As String = {"0", "0", "0", "0", "0", "0", "0", "0"}
                     Dim w年度 As Date
                     w年度 = r9("tb1_NENDO")
 
@@ -153,7 +153,7 @@ Partial Public Class FPDCLASSjH30
 
 
 
-                    ' These values come from the JISY08F222 lookup and stay Nothing when that
+                    ' These values come from the JISY08F222 lookup and stay "0" when that
                     ' lookup finds no row or a column is DBNull.
                     JISYFDW(85, OUTCNT) = If(wj1 >= 0, "0" + Abs(Decimal.Parse(wj1)).ToString("000000000000"), "-" + Abs(Decimal.Parse(wj1)).ToString("000000000000"))
                     JISYFDW(86, OUTCNT) = If(wj2 >= 0, "0" + Abs(Decimal.Parse(wj2)).ToString("000000000000"), "-" + Abs(Decimal.Parse(wj2)).ToString("000000000000"))
