@@ -98,7 +98,7 @@ Partial Public Class FPDCLASSjH30
 
                     'CSV出力行数を１行追加
                     'レコードナンバー１～１２レコード(増減内訳)
-                    Dim mJ1(7) As String
+                    Dim mJ1() As String = {"0", "0", "0", "0", "0", "0", "0", "0"}
                     If dc2 IsNot Nothing Then dc2.Dispose()
                     dc2 = dbj.ExecuteSql2(StrSql2)
                     If dc2.HasRows = True AndAlso dc2.Read() Then
