@@ -93,17 +93,17 @@ Partial Public Class FPDCLASSjH30
                     If READDR2 IsNot Nothing Then READDR2.Dispose()
                     READDR2 = dbj.ExecuteSql2(sqlstr2)
                     Dim t_J0001 As String = Nothing
-                    Dim t_J0011 As String = Nothing
-                    Dim t_J0012 As String = Nothing
-                    Dim t_J0013 As String = Nothing
-                    Dim t_J0014 As String = Nothing
-                    Dim t_J0015 As String = Nothing
-                    Dim t_J0016 As String = Nothing
+                    Dim t_J0011 As String = "0"
+                    Dim t_J0012 As String = "0"
+                    Dim t_J0013 As String = "0"
+                    Dim t_J0014 As String = "0"
+                    Dim t_J0015 As String = "0"
+                    Dim t_J0016 As String = "0"
                     Dim t_J0017 As String = Nothing
-                    Dim t_J0018 As String = Nothing
-                    Dim t_J0019 As String = Nothing
+                    Dim t_J0018 As String = "0"
+                    Dim t_J0019 As String = "0"
                     ' Only the first follow-up row is used. If no row exists, or a column is null,
-                    ' the matching value stays Nothing.
+                    ' the matching value keeps its start value ("0" for the amounts).
                     If READDR2.HasRows AndAlso READDR2.Read() Then
                         If IsDBNull(READDR2("t1_J0001")) = False Then
                             t_J0001 = CStr(READDR2("t1_J0001"))
@@ -143,16 +143,16 @@ Partial Public Class FPDCLASSjH30
                               & " t1.NENDO='" & NNDO_Buf.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & READDR1("tb1_TCD") & " AND t1.HCD=" & READDR1("tb1_HCD") & " AND t1.KBN   = '" & READDR1("tb1_KBN") & "'"
                     If READDR2 IsNot Nothing Then READDR2.Dispose()
                     READDR2 = dbj.ExecuteSql2(sqlstr2)
-                    Dim t_J2501 As String = Nothing
-                    Dim t_J2502 As String = Nothing
-                    Dim t_J2503 As String = Nothing
-                    Dim t_J2504 As String = Nothing
-                    Dim t_J2505 As String = Nothing
-                    Dim t_J2506 As String = Nothing
-                    Dim t_J2508 As String = Nothing
-                    Dim t_J2509 As String = Nothing
-                    ' Same rule for JISY08KF722: first row only, and Nothing where there is no row
-                    ' or the column is null.
+                    Dim t_J2501 As String = "0"
+                    Dim t_J2502 As String = "0"
+                    Dim t_J2503 As String = "0"
+                    Dim t_J2504 As String = "0"
+                    Dim t_J2505 As String = "0"
+                    Dim t_J2506 As String = "0"
+                    Dim t_J2508 As String = "0"
+                    Dim t_J2509 As String = "0"
+                    ' Same rule for JISY08KF722: first row only, and the start value where there is
+                    ' no row or the column is null.
                     If READDR2.HasRows AndAlso READDR2.Read() Then
                         If IsDBNull(READDR2("t1_J2501")) = False Then
                             t_J2501 = CStr(READDR2("t1_J2501"))
