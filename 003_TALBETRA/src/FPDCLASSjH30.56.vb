@@ -17,6 +17,8 @@ Partial Public Class FPDCLASSjH30
     ''' </summary>
     Public Function DJIY06011Z01(ByVal gFILE As String) As Boolean
         Dim wRESULT As Boolean
+        ' -2: table untouched, -1: table was created here, otherwise the previous row count.
+        Dim wKEEP As Integer = -2
         Try
 
             wRESULT = False
@@ -69,6 +71,7 @@ Partial Public Class FPDCLASSjH30
             '配列確保（既存データがあれば追加）
             If JISYFDW2 Is Nothing Then
                 ReDim JISYFDW2(200, wCount - 1)
+                wKEEP = -1
 
                 wSTART = 0
             Else
@@ -77,6 +80,7 @@ Partial Public Class FPDCLASSjH30
                 ' second index. With 10 existing rows and 5 new ones, the bound becomes 14 and
                 ' wSTART is 10.
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + wCount)
+                wKEEP = wSTART
             End If
 
             For i As Integer = 0 To wREC.Length - 1
@@ -145,7 +149,7 @@ Partial Public Class FPDCLASSjH30
                 JISYFDW2(42, wMAX + wSTART) = w.Substring(515, 13).TrimEnd '～検査項目小数点	13	528
                 JISYFDW2(43, wMAX + wSTART) = w.Substring(528, 13).TrimEnd '～検査項目単位	13	541
                 ' Each line must be at least 567 characters (554 + 13). A shorter one throws and
-                ' the call returns False, but rows already stored stay in the table.
+                ' the call returns False, and the table is put back as it was before the call.
                 JISYFDW2(44, wMAX + wSTART) = w.Substring(541, 13).TrimEnd '～	13	554
                 JISYFDW2(45, wMAX + wSTART) = w.Substring(554, 13).TrimEnd '～	13	567
 
@@ -158,6 +162,12 @@ Partial Public Class FPDCLASSjH30
             Return wRESULT
 
         Catch ex As Exception
+
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
 
             wRESULT = False
 
