@@ -216,15 +216,15 @@ Partial Public Class FPDCLASSjH30
                     ' becomes 9750000 and is written as "0000009750000".
                     Dim 率 As String = Refer2("基礎率", "率", "年度='" & MyReader("tb1_NENDO") & "'" & " AND " & "区分コード" & "=" & "09") * 100000000 + 0
 
-                    ' Record 01 recomputes its header fields here instead of using the variables
-                    ' above. They must come out identical to those written for records 02 and 03
-                    ' so that the three lines of one row share the same key.
+                    ' Record 01 recomputes its header fields, except the date, here instead of
+                    ' using the variables above. They must come out identical to those written for
+                    ' records 02 and 03 so that the three lines of one row share the same key.
                     wstr = ""
                     wstr = wstr & Date.Parse(MyReader("tb1_NENDO")).ToString("yy")
                     wstr = wstr & Val(MyReader("tb1_TCD")).ToString("00")
                     wstr = wstr & Val(保険者番号).ToString("000")
                     wstr = wstr & "01"
-                    wstr = wstr & Date.Today().ToString("yyMMdd") 'サクセイ
+                    wstr = wstr & 処理日付 'サクセイ
                     wstr = wstr & Val(Refer2("保険者マスタ", "DIV", "HCD=" & MyReader("tb1_HCD") & " and TCD=" & MyReader("tb1_TCD"))).ToString("0")
                     ' These 84 spaces bring the header to 100 characters. The key fields take 16:
                     ' year 2, prefecture 2, insurer 3, record type 2, date 6, DIV 1.
