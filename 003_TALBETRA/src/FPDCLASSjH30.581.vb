@@ -93,6 +93,9 @@ Partial Public Class FPDCLASSjH30
                     If dbReader2 IsNot Nothing Then dbReader2.Dispose()
                     dbReader2 = dbj.ExecuteSql2(Sqlw)
                     Dim TD As String() = New String(10) {}
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9}
+                        TD(k) = "0"
+                    Next
                     If dbReader2.HasRows = True AndAlso dbReader2.Read() Then
                         If IsDBNull(dbReader2("t1_J0001")) = False Then
                             TD(0) = dbReader2("t1_J0001")
@@ -136,6 +139,9 @@ Partial Public Class FPDCLASSjH30
                     If dbReader2 IsNot Nothing Then dbReader2.Dispose()
                     dbReader2 = dbj.ExecuteSql2(Sqlw)
                     Dim TD2 As String() = New String(8) {}
+                    For k As Integer = 0 To 7
+                        TD2(k) = "0"
+                    Next
                     If dbReader2.HasRows = True AndAlso dbReader2.Read() Then
                         If IsDBNull(dbReader2("t1_J1501")) = False Then
                             TD2(0) = dbReader2("t1_J1501")
