@@ -153,7 +153,7 @@ Partial Public Class FPDCLASSjH30
                     strSQL02 &= " FROM JISY08F41B As t1,JISY08F41B As t2,JISY08F41B As t3,JISY08F41B As t4,JISY08F41B As t5,JISY08F41B As t6"
                     ' All six aliases are tied to the same year, prefecture and insurer, so this
                     ' is an inner join. If any of DIV 20 to 25 is missing for that key, no row
-                    ' comes back and every slot of jsi stays Nothing.
+                    ' comes back and every slot of jsi keeps its start value.
                     strSQL02 &= " WHERE " & _
                         "t1.NENDO = t2.NENDO AND t1.TCD   = t2.TCD AND t1.HCD   = t2.HCD AND " & _
                         "t1.NENDO = t3.NENDO AND t1.TCD   = t3.TCD AND t1.HCD   = t3.HCD AND " & _

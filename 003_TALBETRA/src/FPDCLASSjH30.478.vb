@@ -105,8 +105,7 @@ Partial Public Class FPDCLASSjH30
                         '--分べん介助料　：　（仮負担割合相当額）
                         If Not IsDBNull(ODR2("t1_J4509")) Then W31(6) = ODR2("t1_J4509")
                     End If
-                    ' A slot left Nothing, because there is no detail row or the column is NULL,
-                    ' reaches Decimal.Parse below and throws, so the whole call fails.
+                    ' With no detail row, or a NULL column, a slot keeps "0" and is written as zero.
                     Dim W32 As String = W31(0) '助産料　：　保険（売上請求額） ＆ （請求額）
                     Dim W24 As String = W31(1) '助産料　：　保険（仮負担割合相当額）
                     Dim W20 As String = W31(2) '助産料　：　公費（売上請求額） ＆ （請求額）

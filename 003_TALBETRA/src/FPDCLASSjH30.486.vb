@@ -396,9 +396,8 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(82, OUTCNT) = If(OdbcDRmain("tb1_J0017") >= 0, "0" + Math.Abs(Decimal.Parse(OdbcDRmain("tb1_J0017") * 100000)).ToString("000000000000"), "-" + Math.Abs(Decimal.Parse(OdbcDRmain("tb1_J0017") * 100000)).ToString("000000000000"))
                     JISYFDW(83, OUTCNT) = If(OdbcDRmain("tb1_J0018") >= 0, "0" + Math.Abs(Decimal.Parse(OdbcDRmain("tb1_J0018"))).ToString("000000000000"), "-" + Math.Abs(Decimal.Parse(OdbcDRmain("tb1_J0018"))).ToString("000000000000"))
                     JISYFDW(84, OUTCNT) = If(OdbcDRmain("tb1_J0019") >= 0, "0" + Math.Abs(Decimal.Parse(OdbcDRmain("tb1_J0019"))).ToString("000000000000"), "-" + Math.Abs(Decimal.Parse(OdbcDRmain("tb1_J0019"))).ToString("000000000000"))
-                    ' If the section query returned nothing, these section strings are Nothing and
-                    ' the formatting from here on ends in an exception. A missing section
-                    ' therefore stops the whole run rather than writing blank fields.
+                    ' If the section query returned nothing, the section amounts are still "0" and
+                    ' are written as zero, and the section names are written as blanks.
                     JISYFDW(48, OUTCNT) = If(LenB(js03J0001) < 10, js03J0001 & Space(10 - LenB(js03J0001)), js03J0001)
                     ' The amount blocks hold eight fields each: the main row uses 77 to 84 and
                     ' section N starts at 77+8N. For example, section 6 uses 125 to 132.

@@ -93,7 +93,7 @@ Partial Public Class FPDCLASSjH30
                     ' iArray(54) has slots 0 to 54, but only 0 to 53 are filled. Each category
                     ' takes nine slots in the order J0001, J0011-J0015, J0017-J0019, so table tk
                     ' starts at 9*(k-1); t4, for example, starts at 27. A NULL column leaves its
-                    ' slot Nothing.
+                    ' slot at its start value.
                     Dim iArray(54) As String
                     For Each k0 As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
                         iArray(k0) = "0"

@@ -136,9 +136,9 @@ Partial Public Class FPDCLASSjH30
                     OdbcReader2 = dbj.ExecuteSql2(SelectCommandText2)
 
                     ' When no row has all six subtotals, the join returns nothing and every slot
-                    ' stays Nothing.
+                    ' keeps its start value.
                     If OdbcReader2.HasRows AndAlso OdbcReader2.Read() Then
-                        ' A NULL column is skipped, so its slot keeps its initial Nothing.
+                        ' A NULL column is skipped, so its slot keeps its start value.
                         If Not IsDBNull(OdbcReader2("t1_J0001")) Then myWareki(0) = OdbcReader2("t1_J0001")
                         If Not IsDBNull(OdbcReader2("t1_J0011")) Then myWareki(1) = OdbcReader2("t1_J0011")
                         If Not IsDBNull(OdbcReader2("t1_J0012")) Then myWareki(2) = OdbcReader2("t1_J0012")

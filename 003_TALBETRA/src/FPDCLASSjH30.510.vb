@@ -152,7 +152,7 @@ Partial Public Class FPDCLASSjH30
                     ' The comma list plus the equalities below acts as an inner join. A row comes
                     ' back only when all six DIV rows (24 to 29) exist for this year, prefecture
                     ' and insurer. If any one is missing, no row is returned and every MapDIM slot
-                    ' stays Nothing.
+                    ' keeps its start value.
                     FukuSQL = FukuSQL + " FROM JISY08F221 As t1,JISY08F221 As t2,JISY08F221 As t3,JISY08F221 As t4,JISY08F221 As t5,JISY08F221 As t6"
 
                     FukuSQL = FukuSQL + " WHERE"
@@ -187,8 +187,7 @@ Partial Public Class FPDCLASSjH30
                         ' Only the first row is read. If duplicate DIV rows produced several
                         ' joined rows, the rest are ignored.
                         rsdj2.Read()
-                        ' A NULL column leaves its slot Nothing rather than an empty string or
-                        ' zero.
+                        ' A NULL column leaves its slot at its start value.
                         If Not IsDBNull(rsdj2("t1_J0001")) Then MapDIM(0) = rsdj2("t1_J0001")
                         If Not IsDBNull(rsdj2("t1_J0011")) Then MapDIM(1) = rsdj2("t1_J0011")
                         If Not IsDBNull(rsdj2("t1_J0012")) Then MapDIM(2) = rsdj2("t1_J0012")

@@ -261,7 +261,7 @@ Partial Public Class FPDCLASSjH30
                     ' Taken from the run date, not from NENDO, so exporting the same data on
                     ' another day changes this field.
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                                  '５．交換処理年月日  和暦6桁（y1y2m1m2d1d2）
-                    ' The lookup condition names only HCD. The result is formatted as a single
+                    ' The lookup condition names HCD and TCD. The result is formatted as a single
                     ' digit.
                     JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs1("tb1_HCD") & " and TCD=" & rs1("tb1_TCD"))).ToString("0")    '６．保険者種別      1桁
                     ' Filled with 84 spaces.

@@ -102,7 +102,7 @@ Partial Public Class FPDCLASSjH30
                     SQLtxt2 += " FROM JISY08F21F As t1,JISY08F21F As t2,JISY08F21F As t3,JISY08F21F As t4,JISY08F21F As t5,JISY08F21F As t6"
                     ' All six aliases must share NENDO, TCD and HCD with t1, which makes this an
                     ' inner join. If any one of the six DIV rows is missing for the year and
-                    ' insurer, no row comes back and every slot of w01 stays Nothing.
+                    ' insurer, no row comes back and every slot of w01 keeps its start value.
                     SQLtxt2 = SQLtxt2 & " WHERE " &
                                 "t1.NENDO = t2.NENDO " &
                                 "AND t1.TCD   = t2.TCD " &

@@ -140,7 +140,8 @@ Partial Public Class FPDCLASSjH30
                             & ",t6.J0019 As t6_J0019"
                     ' The six aliases are inner-joined on NENDO, TCD and HCD, so a row comes back
                     ' only when all six DIV records exist for the insurer. If any one is missing,
-                    ' every chk entry stays Nothing.
+                    ' every chk entry keeps its starting value ("0", or Nothing in the J0001 and
+                    ' J0017 slots).
                     SqlStr = SqlStr & " FROM JISY08F21D As t1,JISY08F21D As t2,JISY08F21D As t3,JISY08F21D As t4,JISY08F21D As t5,JISY08F21D As t6"
                     SqlStr = SqlStr & " WHERE t1.NENDO = t2.NENDO" _
                             & " AND t1.TCD   = t2.TCD" _

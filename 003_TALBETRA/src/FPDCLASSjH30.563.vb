@@ -97,8 +97,9 @@ Partial Public Class FPDCLASSjH30
                     If DR1 IsNot Nothing Then DR1.Dispose()
                     DR1 = dbj.ExecuteSql2(ExecSQL1)
 
-                    ' Eleven slots (0 to 10), of which only 0 to 9 are filled. A slot stays
-                    ' Nothing when there is no DIV 18 row or when its column is NULL.
+                    ' Eleven slots (0 to 10), of which only 0 to 9 are filled. A slot keeps its
+                    ' start value ("0", or Nothing for J0001 and J0017) when there is no DIV 18 row
+                    ' or when its column is NULL.
                     Dim W_JISY_2101(10) As String
                     For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9}
                         W_JISY_2101(k) = "0"
@@ -151,8 +152,8 @@ Partial Public Class FPDCLASSjH30
                     If DR1 IsNot Nothing Then DR1.Dispose()
                     DR1 = dbj.ExecuteSql2(ExecSQL1)
 
-                    ' Nine slots (0 to 8), of which only 0 to 7 are filled. The same Nothing rule
-                    ' applies as for W_JISY_2101.
+                    ' Nine slots (0 to 8), of which only 0 to 7 are filled. A slot keeps "0" when
+                    ' there is no row or when its column is NULL.
                     Dim W_JISY_2102(8) As String
                     For k As Integer = 0 To 7
                         W_JISY_2102(k) = "0"

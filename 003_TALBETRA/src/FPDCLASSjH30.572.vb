@@ -459,7 +459,7 @@ Partial Public Class FPDCLASSjH30
                     ' Fields 0 to 5 form the record header. They hold the two-digit year of NENDO
                     ' (for example, a fiscal year starting 2018-04-01 gives "18"), TCD padded to 2
                     ' digits, HCD padded to 3 digits, the fixed file type "03", today's date as
-                    ' yyMMdd, and a one-digit division looked up by HCD. Val gives 0 for
+                    ' yyMMdd, and a one-digit division looked up by TCD and HCD. Val gives 0 for
                     ' non-numeric text, so a bad code is written as zeros rather than failing.
                     JISYFDW(0, OUTCNT) = Date.Parse(rsTmp("tb1_NENDO")).ToString("yy")
 

@@ -116,8 +116,8 @@ Partial Public Class FPDCLASSjH30
                         TW1(k) = "0"
                     Next
 
-                    ' Only the first matching row is read. A null column leaves its TW1 entry as
-                    ' Nothing.
+                    ' Only the first matching row is read. A null column leaves its TW1 entry at
+                    ' its start value.
                     If RS2.HasRows AndAlso RS2.Read() Then
                         If Not IsDBNull(RS2("t1_J0001")) Then TW1(0) = RS2("t1_J0001")
                         If Not IsDBNull(RS2("t1_J0011")) Then TW1(1) = RS2("t1_J0011")
@@ -151,7 +151,7 @@ Partial Public Class FPDCLASSjH30
                     Next
 
                     ' Only the first matching JISY08F22A row is read. A null column leaves its TW2
-                    ' entry as Nothing.
+                    ' entry at its start value.
                     If RS2.HasRows AndAlso RS2.Read() Then
                         If Not IsDBNull(RS2("t1_J4501")) Then TW2(0) = RS2("t1_J4501")
                         If Not IsDBNull(RS2("t1_J4502")) Then TW2(1) = RS2("t1_J4502")

@@ -28,7 +28,7 @@ Partial Public Class FPDCLASSjH30
             cnt = -1
             sr.Close()
             ' Only CR LF ends a record. A final CR LF leaves an empty last piece, and the loops
-            ' below treat it as the end.
+            ' below skip it.
             s = Split(ALLS, vbNewLine)
             Dim trk As Integer = 0
             For ij As Integer = 0 To s.Length - 1
@@ -138,7 +138,7 @@ Partial Public Class FPDCLASSjH30
             Next
 
 
-            ' If the first line is empty, no record is copied and the result stays False.
+            ' The result stays False only when no record was copied.
             If cnt >= 0 Then
 
                 DJIY06012102 = True
@@ -264,7 +264,7 @@ Partial Public Class FPDCLASSjH30
             Next
 
 
-            ' If the first line is empty, no record is copied and the result stays False.
+            ' The result stays False only when no record was copied.
             If cnt >= 0 Then
 
                 DJIY06012103 = True
