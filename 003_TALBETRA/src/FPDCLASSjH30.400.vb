@@ -209,7 +209,7 @@ Partial Public Class FPDCLASSjH30
                     ' The database evaluates 01+1 through 06+1 to 2 through 7. So t1 to t6 are the
                     ' DIV 2 to DIV 7 rows that share the main row's NENDO, TCD, HCD and KBN. These
                     ' are inner joins: if any one of the six rows is missing, no row comes back
-                    ' and every D1610_JB slot stays Nothing.
+                    ' and every D1610_JB slot keeps its start value.
                     w_SQL = w_SQL & " AND " _
                         & "t1.DIV=01+1" _
                         & " AND " _
@@ -228,12 +228,16 @@ Partial Public Class FPDCLASSjH30
 
                     ' Slot layout is (DIV − 2) × 10 + column position, with J0001 at position 0
                     ' and J0011 to J0019 at positions 1 to 9. For example, t3 is the DIV 4 row, so
-                    ' t3_J0014 lands in slot 24. A null column leaves its slot Nothing. Slots 0 to
-                    ' 59 are the only ones filled.
+                    ' t3_J0014 lands in slot 24. A null column leaves its slot at the start value
+                    ' ("0" for an amount read by Decimal.Parse). Slots 0 to 59 are the only ones
+                    ' filled.
                     Dim D1610_JB(60) As String
+                    For k As Integer = 1 To 59
+                        If k Mod 10 <> 0 AndAlso k Mod 10 <> 7 Then D1610_JB(k) = "0"
+                    Next
 
                     ' When none of the six linked rows comes back, this block is skipped and all
-                    ' 60 values stay Nothing for this record.
+                    ' 60 values keep their start value for this record.
                     If drj.HasRows AndAlso drj.Read() Then
 
 

@@ -132,9 +132,9 @@ Partial Public Class FPDCLASSjH30
                     strsql2 = strsql2 & " FROM JISY08KF711 As t1,JISY08KF711 As t2,JISY08KF711 As t3,JISY08KF711 As t4,JISY08KF711 As t5,JISY08KF711 As t6"
                     ' The four join keys tie all six breakdown rows to the outer record's NENDO,
                     ' TCD, HCD and KBN. It is an inner join, so if any one of the six DIV rows is
-                    ' absent the query returns no row and every slot of ARRAY_J stays Nothing. The
-                    ' '/' in "yyyy/MM/dd" is the current culture's date separator, so the literal
-                    ' follows the thread culture.
+                    ' absent the query returns no row and every slot of ARRAY_J keeps its start
+                    ' value. The '/' in "yyyy/MM/dd" is the current culture's date separator, so
+                    ' the literal follows the thread culture.
                     strsql2 = strsql2 & " WHERE t1.NENDO = t2.NENDO AND t1.TCD   = t2.TCD AND t1.HCD   = t2.HCD AND t1.KBN = t2.KBN AND t1.NENDO = t3.NENDO AND t1.TCD   = t3.TCD AND t1.HCD   = t3.HCD AND t1.KBN = t3.KBN AND t1.NENDO = t4.NENDO AND t1.TCD   = t4.TCD AND t1.HCD   = t4.HCD AND t1.KBN = t4.KBN AND t1.NENDO = t5.NENDO AND t1.TCD   = t5.TCD AND t1.HCD   = t5.HCD AND t1.KBN = t5.KBN AND t1.NENDO = t6.NENDO AND t1.TCD   = t6.TCD AND t1.HCD   = t6.HCD AND t1.KBN = t6.KBN AND " & " t1.NENDO='" & prmNENDO.ToString("yyyy/MM/dd") & "'" & " AND t1.TCD=" & dbReader("tb1_TCD") & " AND t1.HCD=" & dbReader("tb1_HCD") & " AND t1.KBN   = '" & dbReader("tb1_KBN") & "'"
                     ' Each alias picks one breakdown row: t1 through t6 take DIV 24 through 29
                     ' (01+23 … 06+23). Breakdown n fills ARRAY_J slots (n-1)*10 to (n-1)*10+9, in
@@ -147,10 +147,13 @@ Partial Public Class FPDCLASSjH30
                     '2ﾚｺｰﾄﾞ以上取得できる？
                     Dim ARRAY_J() As String
 
-                    ' This gives 61 slots (0 to 60), each starting as Nothing. Slots 0–59 are the
-                    ' only ones filled. A NULL column or a missing joined row leaves its slot as
-                    ' Nothing.
+                    ' This gives 61 slots (0 to 60). Amount slots read by Decimal.Parse start as
+                    ' "0", the others as Nothing. Slots 0–59 are the only ones filled. A NULL
+                    ' column or a missing joined row leaves its slot at the start value.
                     ReDim ARRAY_J(60)
+                    For k As Integer = 1 To 59
+                        If k Mod 10 <> 0 AndAlso k Mod 10 <> 7 Then ARRAY_J(k) = "0"
+                    Next
 
                     ' Only the first joined row is read. If the six-way join matches more than one
                     ' combination, the rest are ignored.
@@ -355,9 +358,8 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(48, OUTCNT) = If(LenB(g01_健診受診実績_人数_集計) < 10, g01_健診受診実績_人数_集計 & Space(10 - LenB(g01_健診受診実績_人数_集計)), g01_健診受診実績_人数_集計)
                     ' Breakdown n writes nine amounts to columns 86+(n-1)*9 through 94+(n-1)*9,
                     ' and its count to column 47+n. For example, breakdown 3 uses count column 50
-                    ' and amount columns 104–112. An unscaled value left as Nothing by a missing
-                    ' row or NULL column makes Decimal.Parse throw, which aborts the whole call
-                    ' through the Catch.
+                    ' and amount columns 104–112. An unscaled value missing from the row or NULL
+                    ' keeps its start value "0" and is written as zero.
                     JISYFDW(86, OUTCNT) = If(g01_健診受診実績_受診率_集計 >= 0, "0" & Abs(Decimal.Parse(g01_健診受診実績_受診率_集計)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(g01_健診受診実績_受診率_集計)).ToString("000000000000"))
                     JISYFDW(87, OUTCNT) = If(g01_健診受診実績_自己負担_窓口_無料 >= 0, "0" & Abs(Decimal.Parse(g01_健診受診実績_自己負担_窓口_無料)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(g01_健診受診実績_自己負担_窓口_無料)).ToString("000000000000"))
                     JISYFDW(88, OUTCNT) = If(g01_健診受診実績_自己負担_償還_無料 >= 0, "0" & Abs(Decimal.Parse(g01_健診受診実績_自己負担_償還_無料)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(g01_健診受診実績_自己負担_償還_無料)).ToString("000000000000"))

@@ -115,9 +115,11 @@ Partial Public Class FPDCLASSjH30
 
                     Dim wTBLF() As String
                     ' Eight slots are created and only 0 to 6 are used. A missing detail row or a
-                    ' null column leaves Nothing, which Decimal.Parse rejects, and that fails the
-                    ' whole call.
+                    ' null column leaves "0", which is written as zero.
                     ReDim wTBLF(7)
+                    For k As Integer = 0 To 6
+                        wTBLF(k) = "0"
+                    Next
                     If rs3.HasRows = True Then
                         ' Only the first matching detail row is used.
                         rs3.Read()

@@ -138,12 +138,15 @@ Partial Public Class FPDCLASSjH30
 
                     ' s_1 is re-created for every outer row so no figure carries over from the
                     ' previous insurer or year. It has 55 slots (0 to 54), and slots 0 to 53 are
-                    ' filled. A slot whose column is NULL, or whose detail row is missing, stays
-                    ' Nothing.
+                    ' filled. A slot whose column is NULL, or whose detail row is missing, keeps
+                    ' its start value: "0" for an amount read by Decimal.Parse, else Nothing.
                     ReDim s_1(54)
+                    For k As Integer = 1 To 53
+                        If k Mod 9 <> 0 AndAlso k Mod 9 <> 6 Then s_1(k) = "0"
+                    Next
 
                     ' Only the first joined row is read, and any further rows for the same key are
-                    ' ignored. With no row, every slot stays Nothing.
+                    ' ignored. With no row, every slot keeps its start value.
                     If dtlFPALDT.HasRows AndAlso dtlFPALDT.Read Then
                         ' The slot number is (group - 1) * 9 plus the column's position in the
                         ' order J0001, J0011, J0012, J0013, J0014, J0015, J0017, J0018, J0019,
@@ -365,10 +368,9 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(48, OUTCNT) = If(LenB(ts1_1_J0001) < 10, ts1_1_J0001 & New String(" "c, 10 - LenB(ts1_1_J0001)),
                                                                                ts1_1_J0001)                                 '被保険者：人数
 
-                    ' CType of a Nothing string to Double gives 0, so an empty slot passes the
-                    ' sign test. It then reaches Decimal.Parse, which throws on Nothing, and the
-                    ' Catch below turns that into a failure of the whole call. The same holds for
-                    ' every group from ２欄 to ７欄.
+                    ' A missing or NULL figure keeps its start value "0", so it passes the sign
+                    ' test and is written as zero. The same holds for every group from ２欄 to
+                    ' ７欄.
                     JISYFDW(85, OUTCNT) = If(CType(ts1_1_J0011, Double) >= 0,
                                              "0" & Math.Abs(Decimal.Parse(ts1_1_J0011)).ToString("000000000000"),
                                              "-" & Math.Abs(Decimal.Parse(ts1_1_J0011)).ToString("000000000000"))           '被保険者：受診者数

@@ -101,9 +101,11 @@ Partial Public Class FPDCLASSjH30
                     ' columns (J0001, J0011 to J0015, J0017 to J0019) land at (k-1)*9 onward. For
                     ' example, t4_J0013 goes to 3*9+3 = 30.
                     ReDim t20101(54)
-                    ' With no joined row, or with a NULL column, the entry stays Nothing.
-                    ' Decimal.Parse in the amount lines then throws on that entry, so the whole
-                    ' call fails through the Catch below.
+                    For k As Integer = 1 To 53
+                        If k Mod 9 <> 0 AndAlso k Mod 9 <> 6 Then t20101(k) = "0"
+                    Next
+                    ' With no joined row, or with a NULL column, the entry keeps its start value:
+                    ' "0" for an amount read by Decimal.Parse, which is written as zero.
                     If RS12.HasRows AndAlso RS12.Read() Then
                         If Not IsDBNull(RS12("t1_J0001")) Then
                             t20101(0) = RS12("t1_J0001")

@@ -132,10 +132,13 @@ Partial Public Class FPDCLASSjH30
                     ' Group k, counting from 0, fills Ar(k*10) with J0001 and Ar(k*10+1) to
                     ' Ar(k*10+9) with J0011 to J0019.
                     Dim Ar(60) As String
+                    For k As Integer = 1 To 59
+                        If k Mod 10 <> 0 AndAlso k Mod 10 <> 7 Then Ar(k) = "0"
+                    Next
                     ' All six DIV rows must exist, because the self-join returns nothing when even
-                    ' one is missing. The Ar slots then stay Nothing, as they also do for a NULL
-                    ' column, and the numeric conversion below throws, which aborts the whole
-                    ' call. Only the first joined row is read.
+                    ' one is missing. The Ar slots then keep their start value, as they also do
+                    ' for a NULL column, so an amount is written as zero. Only the first joined
+                    ' row is read.
                     If R2.HasRows AndAlso R2.Read() Then
                         If IsDBNull(R2("t1_J0001")) = False Then Ar(0) = R2("t1_J0001")
                         If IsDBNull(R2("t1_J0011")) = False Then Ar(1) = R2("t1_J0011")

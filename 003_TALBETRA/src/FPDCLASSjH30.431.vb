@@ -118,7 +118,7 @@ Partial Public Class FPDCLASSjH30
                     ' through 06+31 give 32 to 37, so t1 is DIV 32 and t6 is DIV 37, while the
                     ' summary row read by the outer query is DIV 31. The joins are inner joins, so
                     ' if any one of the six rows is missing, no row comes back and every slot of
-                    ' data_read stays Nothing.
+                    ' data_read keeps its start value.
                     SqlTbl2 += " AND t1.DIV=01+31 AND t2.DIV=02+31 AND t3.DIV=03+31 AND t4.DIV=04+31 AND t5.DIV=05+31 AND t6.DIV=06+31"
                     ''READ
                     If readTbl_ds2 IsNot Nothing Then readTbl_ds2.Dispose()
@@ -128,10 +128,14 @@ Partial Public Class FPDCLASSjH30
                     ' order of the select: J0001, J0011, J0012, J0013, J0014, J0015, J0017, J0018,
                     ' J0019. For example, t3_J0013 lands in 18+3 = 21.
                     Dim data_read(54) As String 'レコード
+                    For k As Integer = 1 To 53
+                        If k Mod 9 <> 0 AndAlso k Mod 9 <> 6 Then data_read(k) = "0"
+                    Next
                     If readTbl_ds2.HasRows = True Then
                         ' Only the first row is read.
                         readTbl_ds2.Read()
-                        ' A DBNull column leaves its slot as Nothing rather than an empty string.
+                        ' A DBNull column leaves its slot at the start value: "0" for an amount
+                        ' read by Decimal.Parse, else Nothing.
                         If IsDBNull(readTbl_ds2!t1_J0001) <> True Then
                             data_read(0) = readTbl_ds2!t1_J0001
                         End If
@@ -408,9 +412,8 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(48, OUTCNT) = If(LenB(J_0001) < 10, J_0001 & Space(10 - LenB(J_0001)), J_0001)
                     ' Section values travel as strings. For the sign test the string is converted
                     ' to a number, and Decimal.Parse then reads it again under the current
-                    ' culture. A slot left Nothing, whether by a DBNull column or a missing
-                    ' section row, reaches Decimal.Parse as Nothing, which Decimal.Parse rejects,
-                    ' so the Catch ends the whole run.
+                    ' culture. A DBNull column or a missing section row leaves the start value
+                    ' "0", which is written as zero.
                     JISYFDW(85, OUTCNT) = If(J_0011 >= 0, "0" & Math.Abs(Decimal.Parse(CStr(J_0011))).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(CStr(J_0011))).ToString("000000000000"))
                     JISYFDW(86, OUTCNT) = If(J_0012 >= 0, "0" & Math.Abs(Decimal.Parse(CStr(J_0012))).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(CStr(J_0012))).ToString("000000000000"))
                     JISYFDW(87, OUTCNT) = If(J_0013 >= 0, "0" & Math.Abs(Decimal.Parse(CStr(J_0013))).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(CStr(J_0013))).ToString("000000000000"))

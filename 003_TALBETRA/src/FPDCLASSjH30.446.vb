@@ -143,6 +143,9 @@ Partial Public Class FPDCLASSjH30
                     ' running 0 to 8 over J0001, J0011 to J0015 and J0017 to J0019. For example,
                     ' t3_J0013 goes to ay(18+3) = ay(21).
                     ReDim ay(54)
+                    For k As Integer = 1 To 53
+                        If k Mod 9 <> 0 AndAlso k Mod 9 <> 6 Then ay(k) = "0"
+                    Next
                     If ODR2.HasRows = True AndAlso ODR2.Read() Then
                         If IsDBNull(ODR2.Item("t1_J0001")) = False Then ay(0) = CType(ODR2.Item("t1_J0001"), String)
                         If IsDBNull(ODR2.Item("t1_J0011")) = False Then ay(1) = CType(ODR2.Item("t1_J0011"), String)
@@ -446,8 +449,7 @@ Partial Public Class FPDCLASSjH30
                     '明細行１ tmpT11   t112
                     JISYFDW(48, OUTCNT) = If(LenB(tmpT11) < 10, CType((tmpT11 & New String(" "c, 10 - LenB(tmpT11))), String), CType(tmpT11, String))
                     ' Detail values come from ay, where a null column or an absent detail row
-                    ' leaves Nothing. Decimal.Parse does not accept Nothing, so every detail
-                    ' column must hold a value, or the run ends through the Catch.
+                    ' leaves the start value "0", which is written as zero.
                     JISYFDW(85, OUTCNT) = If(CDbl(t112) >= 0, ("0" & Math.Abs(Decimal.Parse(t112)).ToString("000000000000")), ("-" & Math.Abs(Decimal.Parse(t112)).ToString("000000000000")))
                     JISYFDW(86, OUTCNT) = If(CDbl(t113) >= 0, ("0" & Math.Abs(Decimal.Parse(t113)).ToString("000000000000")), ("-" & Math.Abs(Decimal.Parse(t113)).ToString("000000000000")))
                     JISYFDW(87, OUTCNT) = If(CDbl(t114) >= 0, ("0" & Math.Abs(Decimal.Parse(t114)).ToString("000000000000")), ("-" & Math.Abs(Decimal.Parse(t114)).ToString("000000000000")))

@@ -121,11 +121,15 @@ Partial Public Class FPDCLASSjH30
                     ' t1 = 0) takes slots k*10 to k*10+9: J0001 at +0 and J0011 to J0019 at +1 to
                     ' +9, so t4_J0015 lands in slot 35. The array is created afresh for each year
                     ' row, so nothing carries over from the previous row. A NULL column leaves its
-                    ' slot Nothing.
+                    ' slot at the start value: "0" for an amount read by Decimal.Parse, else
+                    ' Nothing.
                     Dim wJoutai(60) As String
+                    For k As Integer = 1 To 59
+                        If k Mod 10 <> 0 AndAlso k Mod 10 <> 7 Then wJoutai(k) = "0"
+                    Next
 
                     ' When any of the six divisions is missing, the join returns no rows and every
-                    ' slot stays Nothing.
+                    ' slot keeps its start value.
                     If MEJHA_dr2.HasRows AndAlso MEJHA_dr2.Read() Then
                         '---  DB情報を取得 ----
                         If IsDBNull(MEJHA_dr2.Item("t1_J0001")) = False Then wJoutai(0) = MEJHA_dr2.Item("t1_J0001")

@@ -108,67 +108,69 @@ Partial Public Class FPDCLASSjH30
                     If dbReader3 IsNot Nothing Then dbReader3.Dispose()
                     dbReader3 = dbj.ExecuteSql2(SQL3)
 
-                    ' Every value stays Nothing unless the sub-division query returns the column
-                    ' non-null.
+                    ' Every value keeps its start value unless the sub-division query returns the
+                    ' column non-null. The figures start as "0"; the JIS codes and 費用額 start as
+                    ' Nothing, which is written as blanks and as zero.
                     Dim jJ0001 As String = Nothing    'ＪＩＳコード
-                    Dim jJ0011 As String = Nothing   '件数合計
-                    Dim jJ0012 As String = Nothing   '日数合計
-                    Dim jJ0013 As String = Nothing   '金額合計
-                    Dim jJ0014 As String = Nothing   '決定件数計
-                    Dim jJ0015 As String = Nothing   '再審決定件数計
+                    Dim jJ0011 As String = "0"   '件数合計
+                    Dim jJ0012 As String = "0"   '日数合計
+                    Dim jJ0013 As String = "0"   '金額合計
+                    Dim jJ0014 As String = "0"   '決定件数計
+                    Dim jJ0015 As String = "0"   '再審決定件数計
                     Dim jJ0017 As String = Nothing   '費用額
-                    Dim jJ0018 As String = Nothing   '一部負担金額
-                    Dim jJ0019 As String = Nothing   '加算額等
+                    Dim jJ0018 As String = "0"   '一部負担金額
+                    Dim jJ0019 As String = "0"   '加算額等
                     Dim jJ0001_1 As String = Nothing 'ＪＩＳコード
-                    Dim jJ0011_1 As String = Nothing   '件数
-                    Dim jJ0012_1 As String = Nothing   '日数
-                    Dim jJ0013_1 As String = Nothing   '金額
-                    Dim jJ0014_1 As String = Nothing   '決定件数
-                    Dim jJ0015_1 As String = Nothing   '再審決定件数
+                    Dim jJ0011_1 As String = "0"   '件数
+                    Dim jJ0012_1 As String = "0"   '日数
+                    Dim jJ0013_1 As String = "0"   '金額
+                    Dim jJ0014_1 As String = "0"   '決定件数
+                    Dim jJ0015_1 As String = "0"   '再審決定件数
                     Dim jJ0017_1 As String = Nothing   '費用額
-                    Dim jJ0018_1 As String = Nothing   '一部負担金額
-                    Dim jJ0019_1 As String = Nothing   '加算額等
+                    Dim jJ0018_1 As String = "0"   '一部負担金額
+                    Dim jJ0019_1 As String = "0"   '加算額等
                     Dim jJ0001_2 As String = Nothing 'ＪＩＳコード
-                    Dim jJ0011_2 As String = Nothing   '件数
-                    Dim jJ0012_2 As String = Nothing   '日数
-                    Dim jJ0013_2 As String = Nothing   '金額
-                    Dim jJ0014_2 As String = Nothing   '決定件数
-                    Dim jJ0015_2 As String = Nothing   '再審決定件数
+                    Dim jJ0011_2 As String = "0"   '件数
+                    Dim jJ0012_2 As String = "0"   '日数
+                    Dim jJ0013_2 As String = "0"   '金額
+                    Dim jJ0014_2 As String = "0"   '決定件数
+                    Dim jJ0015_2 As String = "0"   '再審決定件数
                     Dim jJ0017_2 As String = Nothing   '費用額
-                    Dim jJ0018_2 As String = Nothing   '一部負担金額
-                    Dim jJ0019_2 As String = Nothing   '加算額等
+                    Dim jJ0018_2 As String = "0"   '一部負担金額
+                    Dim jJ0019_2 As String = "0"   '加算額等
                     Dim jJ0001_3 As String = Nothing 'ＪＩＳコード
-                    Dim jJ0011_3 As String = Nothing   '件数
-                    Dim jJ0012_3 As String = Nothing   '日数
-                    Dim jJ0013_3 As String = Nothing   '金額
-                    Dim jJ0014_3 As String = Nothing   '決定件数
-                    Dim jJ0015_3 As String = Nothing   '再審決定件数
+                    Dim jJ0011_3 As String = "0"   '件数
+                    Dim jJ0012_3 As String = "0"   '日数
+                    Dim jJ0013_3 As String = "0"   '金額
+                    Dim jJ0014_3 As String = "0"   '決定件数
+                    Dim jJ0015_3 As String = "0"   '再審決定件数
                     Dim jJ0017_3 As String = Nothing   '費用額
-                    Dim jJ0018_3 As String = Nothing   '一部負担金額
-                    Dim jJ0019_3 As String = Nothing   '加算額等
+                    Dim jJ0018_3 As String = "0"   '一部負担金額
+                    Dim jJ0019_3 As String = "0"   '加算額等
                     Dim jJ0001_4 As String = Nothing 'ＪＩＳコード
-                    Dim jJ0011_4 As String = Nothing   '件数
-                    Dim jJ0012_4 As String = Nothing   '日数
-                    Dim jJ0013_4 As String = Nothing   '金額
-                    Dim jJ0014_4 As String = Nothing   '決定件数
-                    Dim jJ0015_4 As String = Nothing   '再審決定件数
+                    Dim jJ0011_4 As String = "0"   '件数
+                    Dim jJ0012_4 As String = "0"   '日数
+                    Dim jJ0013_4 As String = "0"   '金額
+                    Dim jJ0014_4 As String = "0"   '決定件数
+                    Dim jJ0015_4 As String = "0"   '再審決定件数
                     Dim jJ0017_4 As String = Nothing   '費用額
-                    Dim jJ0018_4 As String = Nothing   '一部負担金額
-                    Dim jJ0019_4 As String = Nothing   '加算額等
+                    Dim jJ0018_4 As String = "0"   '一部負担金額
+                    Dim jJ0019_4 As String = "0"   '加算額等
                     Dim jJ0001_5 As String = Nothing 'ＪＩＳコード
-                    Dim jJ0011_5 As String = Nothing   '件数
-                    Dim jJ0012_5 As String = Nothing   '日数
-                    Dim jJ0013_5 As String = Nothing   '金額
-                    Dim jJ0014_5 As String = Nothing   '決定件数
-                    Dim jJ0015_5 As String = Nothing   '再審決定件数
+                    Dim jJ0011_5 As String = "0"   '件数
+                    Dim jJ0012_5 As String = "0"   '日数
+                    Dim jJ0013_5 As String = "0"   '金額
+                    Dim jJ0014_5 As String = "0"   '決定件数
+                    Dim jJ0015_5 As String = "0"   '再審決定件数
                     Dim jJ0017_5 As String = Nothing   '費用額
-                    Dim jJ0018_5 As String = Nothing   '一部負担金額
-                    Dim jJ0019_5 As String = Nothing   '加算額等
+                    Dim jJ0018_5 As String = "0"   '一部負担金額
+                    Dim jJ0019_5 As String = "0"   '加算額等
 
-                    ' With no joined row, every value from the six sub-divisions stays Nothing.
+                    ' With no joined row, every value from the six sub-divisions keeps its start
+                    ' value.
                     If dbReader3.HasRows = True AndAlso dbReader3.Read() Then
                         ' Each column is copied only when it is not DBNull, so a null column
-                        ' leaves its variable as Nothing rather than failing the assignment.
+                        ' leaves its variable at its start value rather than failing the assignment.
                         If IsDBNull(dbReader3("t1_J0001")) = False Then
                             jJ0001 = dbReader3("t1_J0001")
                         End If

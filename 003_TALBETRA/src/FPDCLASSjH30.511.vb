@@ -81,6 +81,9 @@ Partial Public Class FPDCLASSjH30
 
                     'データをセットする
                     Dim JHSC07() As String = New String(8) {}
+                    For k As Integer = 0 To 7
+                        JHSC07(k) = "0"
+                    Next
 
                     ' Only the first JISY08F222 row for the year, prefecture and insurer is used.
                     If odrF2.HasRows = True AndAlso odrF2.Read Then
@@ -160,8 +163,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(85, OUTCNT) = If(odrF("tb1_J0019") >= 0, "0" & Math.Abs(Decimal.Parse(odrF("tb1_J0019"))).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(odrF("tb1_J0019"))).ToString("000000000000"))
 
                     ' Each of these eight values must be numeric. If no JISY08F222 row matched, or
-                    ' a column was null, the value stays Nothing and Decimal.Parse fails, which
-                    ' ends the whole run.
+                    ' a column was null, the value stays "0" and is written as zero.
                     JISYFDW(86, OUTCNT) = If(K2501 >= 0, "0" & Math.Abs(Decimal.Parse(K2501)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(K2501)).ToString("000000000000"))
                     JISYFDW(87, OUTCNT) = If(K2502 >= 0, "0" & Math.Abs(Decimal.Parse(K2502)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(K2502)).ToString("000000000000"))
                     JISYFDW(88, OUTCNT) = If(K2503 >= 0, "0" & Math.Abs(Decimal.Parse(K2503)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(K2503)).ToString("000000000000"))

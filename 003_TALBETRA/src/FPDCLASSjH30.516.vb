@@ -81,7 +81,7 @@ Partial Public Class FPDCLASSjH30
                     SQLstmp2 += " FROM JISY08F221 As t1,JISY08F221 As t2,JISY08F221 As t3,JISY08F221 As t4,JISY08F221 As t5,JISY08F221 As t6"
                     ' The six-way self-join on NENDO, TCD and HCD returns a row only when all six
                     ' DIV rows exist for that year, prefecture and insurer. If any one is absent,
-                    ' nothing is returned and every slot stays Nothing.
+                    ' nothing is returned and every slot keeps its start value.
                     SQLstmp2 = SQLstmp2 & " WHERE t1.NENDO = t2.NENDO AND t1.TCD   = t2.TCD AND t1.HCD   = t2.HCD AND t1.NENDO = t3.NENDO AND t1.TCD   = t3.TCD AND t1.HCD   = t3.HCD AND t1.NENDO = t4.NENDO AND t1.TCD   = t4.TCD AND t1.HCD   = t4.HCD AND t1.NENDO = t5.NENDO AND t1.TCD   = t5.TCD AND t1.HCD   = t5.HCD AND t1.NENDO = t6.NENDO AND t1.TCD   = t6.TCD AND t1.HCD   = t6.HCD AND " &
                                 " t1.NENDO='" & wNENDO.ToString("yyyy/MM/dd") & "'" &
                                 " AND t1.TCD=" & rs1被("tb1_TCD") &
@@ -96,11 +96,13 @@ Partial Public Class FPDCLASSjH30
                     ' There are fifty-five slots (0 to 54), and 0 to 53 are filled. Category k (t1
                     ' to t6, k = 0 to 5) uses slots 9k to 9k+8, in the order J0001, J0011 to
                     ' J0015, J0017 to J0019. For example, t4_J0013 lands in 27 + 3 = 30. A NULL
-                    ' column leaves its slot as Nothing.
+                    ' amount leaves its slot at "0".
                     Dim KPJ301044 As String() = New String(54) {}
-                    ' Only the first joined row is read. When there is no row, all slots stay
-                    ' Nothing, and the amount conversions below then receive Nothing instead of
-                    ' numbers.
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        KPJ301044(k) = "0"
+                    Next
+                    ' Only the first joined row is read. When there is no row, every amount slot
+                    ' keeps "0" and is written as zero.
                     If rs3被.HasRows AndAlso rs3被.Read Then
                         If Not IsDBNull(rs3被("t1_J0001")) Then
                             KPJ301044(0) = rs3被("t1_J0001")

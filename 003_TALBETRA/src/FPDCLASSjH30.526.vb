@@ -125,8 +125,11 @@ Partial Public Class FPDCLASSjH30
                     If reader IsNot Nothing Then reader.Dispose()
                     reader = dbj.ExecuteSql2(strSQL2)
 
-                    ' All elements start as Nothing, and a NULL column leaves its slot as Nothing.
+                    ' Slots 0 to 6 start as "0", and a NULL column leaves its slot at "0".
                     ReDim r(7)
+                    For k As Integer = 0 To 6
+                        r(k) = "0"
+                    Next
 
                     If reader.HasRows = True AndAlso reader.Read() Then
 

@@ -99,9 +99,11 @@ Partial Public Class FPDCLASSjH30
                     ' J0012, J0013, J0014, J0015, J0017, J0018, J0019, so breakdown n starts at 9
                     ' × (n − 1). For example, t3_J0013 lands in DATA(18 + 3) = DATA(21).
                     Dim DATA(54) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        DATA(k) = "0"
+                    Next
                     ' Only the first joined row is read. When no row matches, or a column is NULL,
-                    ' the DATA entry stays Nothing. Decimal.Parse below rejects Nothing, so every
-                    ' breakdown amount has to be present or the call ends through the Catch.
+                    ' the DATA entry keeps its start value, so a missing amount is written as zero.
                     If rs2.HasRows AndAlso rs2.Read Then
                         If Not IsDBNull(rs2("t1_J0001")) Then : DATA(0) = rs2("t1_J0001") : End If
                         If Not IsDBNull(rs2("t1_J0011")) Then : DATA(1) = rs2("t1_J0011") : End If

@@ -217,11 +217,15 @@ Partial Public Class FPDCLASSjH30
                     ' There are 61 slots, but only indexes 0 to 59 are filled: ten per detail row,
                     ' six rows.
                     Dim strT(60) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+                        strT(k) = "0"
+                    Next
 
                     If dr1.HasRows AndAlso dr1.Read() Then
                         ' Column J0001 maps to offset 0 and J0011 to J0019 map to offsets 1 to 9.
-                        ' Detail alias tN adds (N-1)*10, so t3_J0014 lands in strT(24). A NULL
-                        ' column leaves its slot at Nothing.
+                        ' Detail alias tN adds (N-1)*10, so t3_J0014 lands in strT(24). With no
+                        ' detail row every slot keeps its start value ("0" for the amounts), and a
+                        ' NULL column leaves its own slot at its start value.
                         If Not IsDBNull(dr1.Item("t1_J0001")) Then strT(0) = dr1.Item("t1_J0001")
                         If Not IsDBNull(dr1.Item("t1_J0011")) Then strT(1) = dr1.Item("t1_J0011")
                         If Not IsDBNull(dr1.Item("t1_J0012")) Then strT(2) = dr1.Item("t1_J0012")

@@ -145,12 +145,16 @@ Partial Public Class FPDCLASSjH30
                     dbReader2 = dbj.ExecuteSql2(strSQL2)
 
                     ' Slots 0 to 53 hold group g field k at g*9+k. For example, t3_J0013 goes
-                    ' to 2*9+3 = 21. Slot 54 is never filled. A slot stays Nothing when its
-                    ' column is null or when the join returned no row.
+                    ' to 2*9+3 = 21. Slot 54 is never filled. A slot keeps its start value
+                    ' ("0" for the amounts) when its column is null or when the join returned
+                    ' no row.
                     Dim wk(55 - 1) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        wk(k) = "0"
+                    Next
 
-                    ' When no row comes back, every slot stays Nothing. Each amount then
-                    ' reaches Decimal.Parse as Nothing, which throws, so the whole call fails.
+                    ' When no row comes back, every slot keeps its start value, so the amounts
+                    ' are written as zero.
                     If dbReader2.HasRows = False Then
                     Else
                         ' Only the first row is used. If the keys match more than one row per
@@ -457,8 +461,8 @@ Partial Public Class FPDCLASSjH30
                     ' and 101 to 108.
                     JISYFDW(48, OUTCNT) = If(LenB(wk_J0001) < 10, wk_J0001 & New String(" "c, 10 - LenB(wk_J0001)), wk_J0001)
                     ' With Option Strict Off, the text is compared as a number. Decimal.Parse
-                    ' then needs non-null numeric text, so a null figure from the second query
-                    ' throws.
+                    ' then needs numeric text; a null or missing figure from the second query
+                    ' arrives as its start value "0".
                     JISYFDW(85, OUTCNT) = If(wk_J0011 >= 0, "0" & Math.Abs(Decimal.Parse(wk_J0011)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(wk_J0011)).ToString("000000000000"))
                     JISYFDW(86, OUTCNT) = If(wk_J0012 >= 0, "0" & Math.Abs(Decimal.Parse(wk_J0012)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(wk_J0012)).ToString("000000000000"))
                     JISYFDW(87, OUTCNT) = If(wk_J0013 >= 0, "0" & Math.Abs(Decimal.Parse(wk_J0013)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(wk_J0013)).ToString("000000000000"))

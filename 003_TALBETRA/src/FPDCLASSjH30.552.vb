@@ -88,6 +88,9 @@ Partial Public Class FPDCLASSjH30
                 DR1 = dbj.ExecuteSql2(SQL1)
                 ''レコード以外の場合
                 Dim g1(10) As String
+                For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9}
+                    g1(k) = "0"
+                Next
 
                 If DR1.HasRows AndAlso DR1.Read() Then
                     If Not IsDBNull(DR1.Item("t1_J0001")) Then g1(0) = DR1.Item("t1_J0001")
@@ -109,6 +112,9 @@ Partial Public Class FPDCLASSjH30
                 If DR1 IsNot Nothing Then DR1.Dispose()
                 DR1 = dbj.ExecuteSql2(SQL1)
                 Dim g2(8) As String
+                For k As Integer = 0 To 7
+                    g2(k) = "0"
+                Next
 
                 If DR1.HasRows AndAlso DR1.Read() Then
                     If Not IsDBNull(DR1.Item("t1_J1501")) Then g2(0) = DR1.Item("t1_J1501")

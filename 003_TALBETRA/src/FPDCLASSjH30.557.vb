@@ -108,6 +108,9 @@ Partial Public Class FPDCLASSjH30
 					If rs2 IsNot Nothing Then rs2.Dispose()
 					rs2 = dbj.ExecuteSql2(sql2)
 					Dim tb1 As String() = New String(9) {} 
+					For k As Integer = 1 To 8
+						tb1(k) = "0"
+					Next
 					If rs2.HasRows Then
 						' Only the first matching row is used.
 						rs2.Read()
@@ -150,6 +153,9 @@ Partial Public Class FPDCLASSjH30
 					If rs2 IsNot Nothing Then rs2.Dispose()
 					rs2 = dbj.ExecuteSql2(sql2)
 					Dim tb2 As String() = New String(7) {}
+					For k As Integer = 0 To 6
+						tb2(k) = "0"
+					Next
 					If rs2.HasRows Then
 						rs2.Read()
 
@@ -176,8 +182,7 @@ Partial Public Class FPDCLASSjH30
 						End If
 					End If
 
-					' With no DIV 36 or JISY08F22D row these stay Nothing, and Decimal.Parse below
-					' then throws, ending the whole run after OUTCNT was already advanced.
+					' With no DIV 36 or JISY08F22D row, or a NULL amount, these amounts keep "0".
 					Dim wJ0001 As String = ""
 					Dim wJ0011 As String = ""
 					Dim wJ0012 As String = ""

@@ -58,10 +58,13 @@ Partial Public Class FPDCLASSjH30
                     If READDR2 IsNot Nothing Then READDR2.Dispose()
                     READDR2 = dbj.ExecuteSql2(TMPACCOUNT)
 
-                    ' ReDim gives a fresh empty array for every insurer row, so a missing or NULL
-                    ' lookup value leaves Nothing rather than the previous insurer's value. Ten
-                    ' slots are made, but only 0 to 8 are filled.
+                    ' ReDim gives a fresh array for every insurer row, so a missing or NULL
+                    ' lookup value leaves the start value ("0" for an amount) rather than the
+                    ' previous insurer's value. Ten slots are made, but only 0 to 8 are filled.
                     ReDim WW_JISY(9)
+                    For k As Integer = 1 To 8
+                        WW_JISY(k) = "0"
+                    Next
                     ' Only the first matching row is read.
                     If READDR2.HasRows AndAlso READDR2.Read() Then
                         If Not IsDBNull(READDR2("t1_J0001")) Then
@@ -102,6 +105,9 @@ Partial Public Class FPDCLASSjH30
 
                     ' Eight slots are made, but only 0 to 6 are filled.
                     ReDim WW_JI22Y(7)
+                    For k As Integer = 0 To 6
+                        WW_JI22Y(k) = "0"
+                    Next
                     If READDR2.HasRows AndAlso READDR2.Read() Then
                         If Not IsDBNull(READDR2("t1_J3501")) Then
                             WW_JI22Y(0) = READDR2("t1_J3501")
@@ -213,9 +219,8 @@ Partial Public Class FPDCLASSjH30
                     Else
                         JISYFDW(48, OUTCNT) = wf07wj
                     End If
-                    ' These values come from the DIV 27 lookup, so they are Nothing when that row
-                    ' is missing or the column is NULL, and Decimal.Parse then throws, ending the
-                    ' whole run through the Catch below.
+                    ' These values come from the DIV 27 lookup, so they are "0" when that row is
+                    ' missing or the column is NULL.
                     JISYFDW(85, OUTCNT) = If((wf07kj >= 0), "0" & Math.Abs(Decimal.Parse(wf07kj)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(wf07kj)).ToString("000000000000"))
                     JISYFDW(86, OUTCNT) = If((wf07k1 >= 0), "0" & Math.Abs(Decimal.Parse(wf07k1)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(wf07k1)).ToString("000000000000"))
                     JISYFDW(87, OUTCNT) = If((wf07k2 >= 0), "0" & Math.Abs(Decimal.Parse(wf07k2)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(wf07k2)).ToString("000000000000"))

@@ -66,9 +66,12 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR2 = SQLSTR2 & " AND t1.DIV=1+35"
                     If objReader1 IsNot Nothing Then objReader1.Dispose()
                     objReader1 = dbj.ExecuteSql2(SQLSTR2)
-                    ' Ten slots, 0 to 9. Without a detail row or with a null column, a slot stays
-                    ' Nothing, and Decimal.Parse below then throws for the whole call.
+                    ' Ten slots, 0 to 9. Without a detail row or with a null column, an amount
+                    ' slot keeps "0" and is written as zero.
                     ReDim DW(9)
+                    For k As Integer = 1 To 8
+                        DW(k) = "0"
+                    Next
                     If objReader1.Read Then
                         If Not (IsDBNull(objReader1("t1_J0001"))) Then DW(0) = objReader1("t1_J0001")
                         If Not (IsDBNull(objReader1("t1_J0011"))) Then DW(1) = objReader1("t1_J0011")
@@ -89,6 +92,9 @@ Partial Public Class FPDCLASSjH30
                     objReader1 = dbj.ExecuteSql2(SQLSTR2)
                     ' Eight slots, 0 to 7. The same rule holds for a missing row or a null column.
                     ReDim DWJ(7)
+                    For k As Integer = 0 To 6
+                        DWJ(k) = "0"
+                    Next
                     If objReader1.Read Then
                         If Not (IsDBNull(objReader1("t1_J4501"))) Then DWJ(0) = objReader1("t1_J4501")
                         If Not (IsDBNull(objReader1("t1_J4502"))) Then DWJ(1) = objReader1("t1_J4502")

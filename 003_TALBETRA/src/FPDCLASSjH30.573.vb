@@ -91,18 +91,18 @@ Partial Public Class FPDCLASSjH30
                     rsY = dbj.ExecuteSql2(sqlY)
 
                     Dim t1_J0001 As String = Nothing
-                    Dim t1_J0011 As String = Nothing
-                    Dim t1_J0012 As String = Nothing
-                    Dim t1_J0013 As String = Nothing
-                    Dim t1_J0014 As String = Nothing
-                    Dim t1_J0015 As String = Nothing
-                    Dim t1_J0016 As String = Nothing
+                    Dim t1_J0011 As String = "0"
+                    Dim t1_J0012 As String = "0"
+                    Dim t1_J0013 As String = "0"
+                    Dim t1_J0014 As String = "0"
+                    Dim t1_J0015 As String = "0"
+                    Dim t1_J0016 As String = "0"
                     Dim t1_J0017 As String = Nothing
-                    Dim t1_J0018 As String = Nothing
-                    Dim t1_J0019 As String = Nothing
+                    Dim t1_J0018 As String = "0"
+                    Dim t1_J0019 As String = "0"
 
                     ' Only the first matching row is read, and any further rows are ignored. With
-                    ' no row, or with a NULL column, the value stays Nothing.
+                    ' no row, or with a NULL column, the value keeps its start value.
                     If rsY.HasRows Then
                         rsY.Read()
                         If IsDBNull(rsY("t1_J0001")) = False Then
@@ -155,14 +155,14 @@ Partial Public Class FPDCLASSjH30
                     If rsY IsNot Nothing Then rsY.Dispose()
                     rsY = dbj.ExecuteSql2(sqlY)
 
-                    Dim t1_J2501 As String = Nothing
-                    Dim t1_J2502 As String = Nothing
-                    Dim t1_J2503 As String = Nothing
-                    Dim t1_J2504 As String = Nothing
-                    Dim t1_J2505 As String = Nothing
-                    Dim t1_J2506 As String = Nothing
-                    Dim t1_J2508 As String = Nothing
-                    Dim t1_J2509 As String = Nothing
+                    Dim t1_J2501 As String = "0"
+                    Dim t1_J2502 As String = "0"
+                    Dim t1_J2503 As String = "0"
+                    Dim t1_J2504 As String = "0"
+                    Dim t1_J2505 As String = "0"
+                    Dim t1_J2506 As String = "0"
+                    Dim t1_J2508 As String = "0"
+                    Dim t1_J2509 As String = "0"
 
                     If rsY.HasRows Then
                         rsY.Read()
@@ -250,9 +250,8 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(85, OUTCNT) = If(rs("tb1_J0019") >= 0, "0" & Math.Abs(Decimal.Parse(rs("tb1_J0019"))).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(rs("tb1_J0019"))).ToString("000000000000"))
 
                     JISYFDW(48, OUTCNT) = If(LenB(t1_J0001_1) < 10, t1_J0001_1 & New String(" ", 10 - LenB(t1_J0001_1)), t1_J0001_1)
-                    ' These fields come from the DIV 18 row. Decimal.Parse does not accept
-                    ' Nothing, so a missing row or a NULL amount ends the whole run through the
-                    ' Catch. Every main row therefore needs a complete related row.
+                    ' These fields come from the DIV 18 row. A missing row or a NULL amount is
+                    ' written as zero.
                     JISYFDW(86, OUTCNT) = If(t1_J0011_1 >= 0, "0" & Math.Abs(Decimal.Parse(t1_J0011_1)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(t1_J0011_1)).ToString("000000000000"))
                     JISYFDW(87, OUTCNT) = If(t1_J0012_1 >= 0, "0" & Math.Abs(Decimal.Parse(t1_J0012_1)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(t1_J0012_1)).ToString("000000000000"))
                     JISYFDW(88, OUTCNT) = If(t1_J0013_1 >= 0, "0" & Math.Abs(Decimal.Parse(t1_J0013_1)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(t1_J0013_1)).ToString("000000000000"))
@@ -265,8 +264,8 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(93, OUTCNT) = If(t1_J0018_1 >= 0, "0" & Math.Abs(Decimal.Parse(t1_J0018_1)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(t1_J0018_1)).ToString("000000000000"))
                     JISYFDW(94, OUTCNT) = If(t1_J0019_1 >= 0, "0" & Math.Abs(Decimal.Parse(t1_J0019_1)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(t1_J0019_1)).ToString("000000000000"))
 
-                    ' These fields come from the JISY08F22A row for the same year and insurer. The
-                    ' same complete-row requirement applies; J2507 is not carried.
+                    ' These fields come from the JISY08F22A row for the same year and insurer. A
+                    ' missing row or a NULL amount is likewise written as zero; J2507 is not carried.
                     JISYFDW(95, OUTCNT) = If(t1_J2501_2 >= 0, "0" & Math.Abs(Decimal.Parse(t1_J2501_2)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(t1_J2501_2)).ToString("000000000000"))
                     JISYFDW(96, OUTCNT) = If(t1_J2502_2 >= 0, "0" & Math.Abs(Decimal.Parse(t1_J2502_2)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(t1_J2502_2)).ToString("000000000000"))
                     JISYFDW(97, OUTCNT) = If(t1_J2503_2 >= 0, "0" & Math.Abs(Decimal.Parse(t1_J2503_2)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(t1_J2503_2)).ToString("000000000000"))

@@ -113,6 +113,9 @@ Partial Public Class FPDCLASSjH30
                     jyoken2 = dbj.ExecuteSql2(SQLSTR2)
 
                     ReDim SVALDATA(54)
+                    For k As Integer = 1 To 53
+                        If k Mod 9 <> 0 AndAlso k Mod 9 <> 6 Then SVALDATA(k) = "0"
+                    Next
 
                     If jyoken2.HasRows = True AndAlso jyoken2.Read() Then
 

@@ -112,10 +112,12 @@ Partial Public Class FPDCLASSjH30
                     ' position, where J0001 is 0 and J0011 to J0019 are 1 to 9. For example, the
                     ' DIV 4 row's J0013 goes to index 23.
                     Dim J_DATA(60) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+                        J_DATA(k) = "0"
+                    Next
 
-                    ' All sixty detail values must be present and numeric. When no row comes back,
-                    ' or a column is DBNull, the J_DATA entry stays Nothing and the decimal.Parse
-                    ' calls below throw, which aborts the whole call through the Catch.
+                    ' When no row comes back, or a column is DBNull, the J_DATA entry keeps its
+                    ' start value, so a missing amount is written as zero.
                     If dRead07.HasRows AndAlso dRead07.Read Then
                         If IsDBNull((dRead07.Item("t1_J0001"))) = False Then J_DATA(0) = dRead07.Item("t1_J0001")
                         If IsDBNull((dRead07.Item("t1_J0011"))) = False Then J_DATA(1) = dRead07.Item("t1_J0011")
@@ -386,7 +388,7 @@ Partial Public Class FPDCLASSjH30
             Throw New Exception("DJOY070311F01 " & ex.Message, ex)
         Finally
             If dRead07 IsNot Nothing Then dRead07.Dispose()
-            ' Runs on both success and failure so the header reader is always released.
+            ' Runs on both success and failure so the header and detail readers are always released.
             If dRead05 IsNot Nothing Then
                 dRead05.Dispose()
             End If

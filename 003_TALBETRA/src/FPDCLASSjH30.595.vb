@@ -154,7 +154,7 @@ Partial Public Class FPDCLASSjH30
                     strSQL1 &= " FROM JISY08KF731 As t1,JISY08KF731 As t2,JISY08KF731 As t3,JISY08KF731 As t4,JISY08KF731 As t5,JISY08KF731 As t6"
                     ' All six aliases must share NENDO, TCD, HCD and KBN. If any one of the six
                     ' DIV rows is missing for that key, the join returns no row at all and every T
-                    ' slot below stays Nothing.
+                    ' slot below keeps its start value.
                     strSQL1 &= " WHERE t1.NENDO = t2.NENDO AND t1.TCD   = t2.TCD AND t1.HCD   = t2.HCD AND t1.KBN = t2.KBN" & _
                               " AND t1.NENDO = t3.NENDO AND t1.TCD   = t3.TCD AND t1.HCD   = t3.HCD AND t1.KBN = t3.KBN" & _
                               " AND t1.NENDO = t4.NENDO AND t1.TCD   = t4.TCD AND t1.HCD   = t4.HCD AND t1.KBN = t4.KBN" & _
@@ -175,12 +175,15 @@ Partial Public Class FPDCLASSjH30
 
                     'データ有
                     Dim T() As String = New String(54) {}
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        T(k) = "0"
+                    Next
                     ' Only the first joined row is read. Any further rows for the same key are
                     ' ignored.
                     If InpReader.HasRows = True AndAlso InpReader.Read() Then
-                        ' A NULL column leaves the wJ....a to f local at "" but its T slot at
-                        ' Nothing. Only the T values reach the output below, so a NULL arrives
-                        ' there as Nothing, not "".
+                        ' A NULL column leaves the wJ....a to f local at "" and its T slot at its
+                        ' start value ("0" for an amount, Nothing for J0001 and J0017). Only the T
+                        ' values reach the output below.
                         If IsDBNull(InpReader("t1_J0001")) = False Then
                             wJ0001a = InpReader("t1_J0001")
                             T(0) = wJ0001a

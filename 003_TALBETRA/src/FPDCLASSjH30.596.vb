@@ -66,9 +66,12 @@ Partial Public Class FPDCLASSjH30
                     tSQL = tSQL & " AND" & " t1.DIV=1+26"
                     If dr2 IsNot Nothing Then dr2.Dispose()
                     dr2 = dbj.ExecuteSql2(tSQL)
-                    ' Entries left unset stay Nothing when the query returns no row or the column
+                    ' An entry keeps its start value when the query returns no row or the column
                     ' is DBNull. Slot 9 is never filled.
                     Dim 実績５(9) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8}
+                        実績５(k) = "0"
+                    Next
                     If dr2.HasRows AndAlso dr2.Read() Then
                         If Not IsDBNull(dr2("t1_J0001")) Then
                             実績５(0) = (dr2("t1_J0001")) '事務費・賃金(給料)
@@ -108,6 +111,9 @@ Partial Public Class FPDCLASSjH30
                     If dr2 IsNot Nothing Then dr2.Dispose()
                     dr2 = dbj.ExecuteSql2(tSQL)
                     Dim 実績６(7) As String
+                    For k As Integer = 0 To 6
+                        実績６(k) = "0"
+                    Next
                     If dr2.HasRows AndAlso dr2.Read() Then
                         If Not IsDBNull(dr2("t1_J3501")) Then
                             実績６(0) = (dr2("t1_J3501")) 'データヘルスコラボヘルス事業費（都道府県）（健診)

@@ -131,11 +131,14 @@ Partial Public Class FPDCLASSjH30
 
                     ' The bound 60 gives 61 slots. Slots 0 to 59 are filled and 60 is left unused.
                     Dim tbjstr(60) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+                        tbjstr(k) = "0"
+                    Next
 
                     If objDR.HasRows AndAlso objDR.Read() Then
                         ' Slot = (table number - 1) * 10 + column position, with J0001 at 0 and
                         ' J0011 to J0019 at 1 to 9. For example, t3_J0014 lands in 20 + 4 = 24. A
-                        ' null column leaves its slot Nothing.
+                        ' null column leaves its slot at its start value ("0" for an amount).
                         If IsDBNull(objDR("t1_J0001")) = False Then tbjstr(0) = objDR("t1_J0001")
                         If IsDBNull(objDR("t1_J0011")) = False Then tbjstr(1) = objDR("t1_J0011")
                         If IsDBNull(objDR("t1_J0012")) = False Then tbjstr(2) = objDR("t1_J0012")
@@ -199,8 +202,7 @@ Partial Public Class FPDCLASSjH30
 
                     End If
                     ' Suffix _k is category k and reads slots (k-1)*10 to (k-1)*10+9, so _4 reads
-                    ' 30 to 39. CDbl reads a Nothing slot as 0, but decimal.Parse throws on
-                    ' Nothing, so a null category amount makes the whole call fail.
+                    ' 30 to 39. A null category amount is "0" here and is written as zero.
                     Dim J0001_1 As String = tbjstr(0)       '療養給付費
                     Dim J0001_2 As String = tbjstr(10)      '療養給付費
                     Dim J0001_3 As String = tbjstr(20)      '療養給付費

@@ -101,7 +101,7 @@ Partial Public Class FPDCLASSjH30
                     ' Six copies of JISY08KF731 are joined so that one result row carries ten
                     ' columns for each of DIV 2 to 7 side by side. The joins are inner, so a key
                     ' that lacks any one of the six DIV rows returns no row. Every bToc slot then
-                    ' stays Nothing.
+                    ' keeps its start value.
                     SQLstr1 = SQLstr1 & "SELECT " &
                               "t1.J0001 As t1_J0001," &
                               "t1.J0011 As t1_J0011," &
@@ -199,13 +199,13 @@ Partial Public Class FPDCLASSjH30
 
                     '退職被保険者等療養給付費交付金　内訳書のセット
                     Dim bToc(60) As String
-                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9}
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
                         bToc(k) = "0"
                     Next
                     ' bToc slot number is (block - 1) * 10 + column position. Block 1 to 6 is t1
                     ' to t6, and column positions 0 to 9 follow J0001, J0011 to J0019. Example:
-                    ' t3_J0015 is (3 - 1) * 10 + 5 = 25. Slot 60 is never filled. A slot stays
-                    ' Nothing when its column is DBNull or no row came back.
+                    ' t3_J0015 is (3 - 1) * 10 + 5 = 25. Slot 60 is never filled. A slot keeps its
+                    ' start value ("0" for an amount) when its column is DBNull or no row came back.
                     If DR1.HasRows = True Then
                         ' Only the first joined row is read. A second row for the same key is
                         ' ignored.

@@ -77,22 +77,22 @@ Partial Public Class FPDCLASSjH30
                 '
                 Do While hRow.Read
                     Dim GJ0001 As String = Nothing
-                    Dim GJ0011 As String = Nothing
-                    Dim GJ0012 As String = Nothing
-                    Dim GJ0013 As String = Nothing
-                    Dim GJ0014 As String = Nothing
-                    Dim GJ0015 As String = Nothing
+                    Dim GJ0011 As String = "0"
+                    Dim GJ0012 As String = "0"
+                    Dim GJ0013 As String = "0"
+                    Dim GJ0014 As String = "0"
+                    Dim GJ0015 As String = "0"
                     Dim GJ0017 As String = Nothing
-                    Dim GJ0018 As String = Nothing
-                    Dim GJ0019 As String = Nothing
+                    Dim GJ0018 As String = "0"
+                    Dim GJ0019 As String = "0"
 
-                    Dim GJ3501 As String = Nothing
-                    Dim GJ3502 As String = Nothing
-                    Dim GJ3503 As String = Nothing
-                    Dim GJ3504 As String = Nothing
-                    Dim GJ3505 As String = Nothing
-                    Dim GJ3508 As String = Nothing
-                    Dim GJ3509 As String = Nothing
+                    Dim GJ3501 As String = "0"
+                    Dim GJ3502 As String = "0"
+                    Dim GJ3503 As String = "0"
+                    Dim GJ3504 As String = "0"
+                    Dim GJ3505 As String = "0"
+                    Dim GJ3508 As String = "0"
+                    Dim GJ3509 As String = "0"
 
                     Dim w処理月 As Date
                     ' The year column is read as a Date so that it can be reformatted for the
@@ -111,7 +111,7 @@ Partial Public Class FPDCLASSjH30
 
                     If hRow1 IsNot Nothing Then hRow1.Dispose()
                     hRow1 = dbj.ExecuteSql2(SqlTxt1)
-                    ' When no detail row matches, the GJ values stay Nothing.
+                    ' When no detail row matches, the GJ values keep their start values.
                     If hRow1.HasRows = True AndAlso hRow1.Read() Then
                         '件数カウント
                         If Not IsDBNull(hRow1("t1_J0001")) Then

@@ -108,9 +108,12 @@ Partial Public Class FPDCLASSjH30
                         If myReader08F IsNot Nothing Then myReader08F.Dispose()
                         myReader08F = dbj.ExecuteSql2(strWK)
 
-                        ' Only indexes 0 to 9 are filled. An entry stays Nothing when no matching
-                        ' row exists or the column is NULL.
+                        ' Only indexes 0 to 9 are filled. An entry keeps its start value ("0" for
+                        ' an amount) when no matching row exists or the column is NULL.
                         Dim a_外来div017 As String() = New String(10) {}
+                        For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9}
+                            a_外来div017(k) = "0"
+                        Next
                         With myReader08F
                             If .HasRows = True AndAlso .Read() Then
                                 If IsDBNull(myReader08F.Item("t1_J0001")) = False Then a_外来div017(0) = myReader08F.Item("t1_J0001") ' div01 = 1
@@ -141,8 +144,11 @@ Partial Public Class FPDCLASSjH30
                         myReader08F = dbj.ExecuteSql2(strWK)
 
                         ' Only indexes 0 to 7 are filled, and J1507 is not read. Entries stay
-                        ' Nothing when no row or a NULL column is found.
+                        ' "0" when no row or a NULL column is found.
                         Dim a_食事work As String() = New String(8) {}
+                        For k As Integer = 0 To 7
+                            a_食事work(k) = "0"
+                        Next
                         With myReader08F
                             If .HasRows = True AndAlso .Read() Then
                                 If IsDBNull(myReader08F.Item("t1_J1501")) = False Then a_食事work(0) = myReader08F.Item("t1_J1501") ' 食事件数

@@ -69,9 +69,11 @@ Partial Public Class FPDCLASSjH30
                     objReader2 = dbj.ExecuteSql2(strSQL02)        '明細検索SQLの発行
 
                     Dim JIS0011() As String '帳票用ワーク
-                    ' Elements not set below stay Nothing. Decimal.Parse in the formatting then
-                    ' throws, which ends the whole run.
+                    ' Amount elements not set below stay "0" and are written as zero.
                     ReDim JIS0011(10)       '帳票用ワーク初期化
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9}
+                        JIS0011(k) = "0"
+                    Next
 
                     If objReader2.HasRows = True AndAlso objReader2.Read() Then
                         'データコピー
@@ -98,6 +100,9 @@ Partial Public Class FPDCLASSjH30
 
                     Dim JIS0012() As String '帳票用ワーク
                     ReDim JIS0012(8)       '帳票用ワーク初期化
+                    For k As Integer = 0 To 7
+                        JIS0012(k) = "0"
+                    Next
 
                     If objReader2.HasRows = True AndAlso objReader2.Read() Then
                         'データコピー

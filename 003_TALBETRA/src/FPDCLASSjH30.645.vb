@@ -90,11 +90,18 @@ Partial Public Class FPDCLASSjH30
             If readerJU.HasRows Then
                 Do While readerJU.Read
                     ' The arrays are created fresh for each insurer, so a missing detail row
-                    ' leaves Nothing rather than the previous insurer's values.
+                    ' leaves the start value ("0" for an amount) rather than the previous
+                    ' insurer's values.
                     Dim HYF05() As String
                     ReDim HYF05(9)
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8}
+                        HYF05(k) = "0"
+                    Next
                     Dim TOKF05() As String
                     ReDim TOKF05(7)
+                    For k As Integer = 0 To 6
+                        TOKF05(k) = "0"
+                    Next
 
                     Dim nendo As Date = readerJU.Item("tb1_NENDO")
                     '特定健診年間状況
@@ -218,9 +225,8 @@ Partial Public Class FPDCLASSjH30
                     ' Values whose LenB is below 10 are right-padded with spaces to reach 10.
                     ' Longer values pass through unchanged.
                     JISYFDW(48, OUTCNT) = If(LenB(HYF05(0)) < 10, HYF05(0) & (New String(Chr(&H20), 10 - LenB(HYF05(0)))), HYF05(0))           '48.特定健診対象者数 10
-                    ' HYF05 entries stay Nothing when the DIV=36 row is missing or the column is
-                    ' null. Nothing compares as 0, but Decimal.Parse(Nothing) throws, so such an
-                    ' insurer ends the run.
+                    ' HYF05 amount entries stay "0" when the DIV=36 row is missing or the column
+                    ' is null, and are written as zero.
                     JISYFDW(85, OUTCNT) = If(HYF05(1) >= 0, "0" & (System.Math.Abs(Decimal.Parse(HYF05(1))).ToString("000000000000")), "-" & (System.Math.Abs(Decimal.Parse(HYF05(1))).ToString("000000000000")))           '49.(1)の受診者数 12
                     JISYFDW(86, OUTCNT) = If(HYF05(2) >= 0, "0" & (System.Math.Abs(Decimal.Parse(HYF05(2))).ToString("000000000000")), "-" & (System.Math.Abs(Decimal.Parse(HYF05(2))).ToString("000000000000")))           '50.(2)の受診者数 12
                     JISYFDW(87, OUTCNT) = If(HYF05(3) >= 0, "0" & (System.Math.Abs(Decimal.Parse(HYF05(3))).ToString("000000000000")), "-" & (System.Math.Abs(Decimal.Parse(HYF05(3))).ToString("000000000000")))           '51.(3)の受診者数 12

@@ -90,6 +90,9 @@ Partial Public Class FPDCLASSjH30
                     ' A fresh array for each outer row, so values from the previous insurer cannot
                     ' carry over when a query returns no row or a column is null.
                     ReDim JISY(10)
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9}
+                        JISY(k) = "0"
+                    Next
                     If myAdapter2.HasRows = True Then
                         myAdapter2.Read()
                         If IsDBNull(myAdapter2("t1_J0001")) = False Then JISY(0) = myAdapter2("t1_J0001")
@@ -120,6 +123,9 @@ Partial Public Class FPDCLASSjH30
                     ' Preserve keeps slots 0 to 9 from the DIV 18 row. Slots 10 to 17 take the
                     ' eight JISY08F32A columns in select order, and J2507 is not read.
                     ReDim Preserve JISY(18)
+                    For k As Integer = 10 To 17
+                        JISY(k) = "0"
+                    Next
                     If myAdapter2.HasRows = True Then
                         myAdapter2.Read()
                         If IsDBNull(myAdapter2("t1_J2501")) = False Then JISY(10) = myAdapter2("t1_J2501")
@@ -132,10 +138,8 @@ Partial Public Class FPDCLASSjH30
                         If IsDBNull(myAdapter2("t1_J2509")) = False Then JISY(17) = myAdapter2("t1_J2509")
                     End If
 
-                    ' Slots the second and third queries did not fill are Nothing. Decimal.Parse
-                    ' throws on Nothing in the lines below, so every selected row needs a DIV 18
-                    ' row and a JISY08F32A row with non-null amounts. Otherwise the whole call
-                    ' fails.
+                    ' Amount slots the second and third queries did not fill keep "0" and are
+                    ' written as zero.
                     Dim a_J0001 As String = JISY(0)
                     Dim a_J0011 As String = JISY(1)
                     Dim a_J0012 As String = JISY(2)

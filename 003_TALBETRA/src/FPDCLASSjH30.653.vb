@@ -74,6 +74,9 @@ Partial Public Class FPDCLASSjH30
                     jisy08Cn2 = dbj.ExecuteSql2(SQLtxt2)
                     '-------------------------------------------------------------------------------
                     Dim kijyun_0 As String() = New String(9) {}
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8}
+                        kijyun_0(k) = "0"
+                    Next
                     If jisy08Cn2.HasRows = True Then
                         jisy08Cn2.Read()
                         If IsDBNull(jisy08Cn2("t1_J0001")) = False Then kijyun_0(0) = jisy08Cn2("t1_J0001")
@@ -108,6 +111,9 @@ Partial Public Class FPDCLASSjH30
                     jisy08Cn2 = dbj.ExecuteSql2(SQLtxt2)
                     '-------------------------------------------------------------------------------
                     Dim kijyun_1 As String() = New String(7) {}
+                    For k As Integer = 0 To 6
+                        kijyun_1(k) = "0"
+                    Next
                     If jisy08Cn2.HasRows = True Then
                         jisy08Cn2.Read()
                         If IsDBNull(jisy08Cn2("t1_J3501")) = False Then kijyun_1(0) = jisy08Cn2("t1_J3501")

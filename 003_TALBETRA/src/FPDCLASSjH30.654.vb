@@ -118,10 +118,12 @@ Partial Public Class FPDCLASSjH30
                     ' J0012=2, J0013=3, J0014=4, J0015=5, J0017=6, J0018=7, J0019=8. For example,
                     ' t3_J0014 lands in 9×2+4 = 22.
                     Dim T_DATA() As String = New String(54) {}
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        T_DATA(k) = "0"
+                    Next
 
-                    ' With no joined row, or with a NULL column, the slot stays Nothing.
-                    ' Decimal.Parse below then throws on that Nothing, and the Catch wraps the
-                    ' error, ending the whole run.
+                    ' With no joined row, or with a NULL column, the slot keeps its start value,
+                    ' so an amount is written as zero.
                     If READ_JISY08F.HasRows = True Then
 
                         ' Only the first joined row is read. Any further rows for the same keys

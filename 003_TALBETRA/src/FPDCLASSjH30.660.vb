@@ -146,11 +146,15 @@ Partial Public Class FPDCLASSjH30
                     If drSHUKEIV IsNot Nothing Then drSHUKEIV.Dispose()
                     drSHUKEIV = dbj.ExecuteSql2(SHUKEISTR, True)
                     ' WK_COLM(60) holds 61 slots. Slots 0 to 59 are used, ten per category in the
-                    ' order J0001, then J0011 to J0019. A null column leaves its slot as Nothing.
+                    ' order J0001, then J0011 to J0019. A null column leaves its slot at its start
+                    ' value ("0" for the amounts).
                     Dim WK_COLM(60) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+                        WK_COLM(k) = "0"
+                    Next
                     ' Only the first joined row is read. If a category has more than one row for
                     ' the key, the join returns several rows, and which comes first is up to the
-                    ' database. When no row comes back, every slot stays Nothing.
+                    ' database. When no row comes back, every slot keeps its start value.
                     If drSHUKEIV.HasRows AndAlso drSHUKEIV.Read Then
                         If Not (IsDBNull(drSHUKEIV("t1_J0001"))) Then
                             WK_COLM(0) = drSHUKEIV("t1_J0001")
@@ -455,9 +459,8 @@ Partial Public Class FPDCLASSjH30
                     ' record-level fields above fit the same rule with k = 0.
                     JISYFDW(48, OUTCNT) = If(LenB(J0001_1) < 10, J0001_1 & New String(" ", 10 - LenB(J0001_1)), J0001_1)
                     ' The string is turned into a number for the sign test and parsed again by
-                    ' Decimal.Parse for the digits, so each of these slots must hold a numeric
-                    ' string. A slot left Nothing makes Decimal.Parse throw, and the whole call
-                    ' then fails through the Catch below.
+                    ' Decimal.Parse for the digits. A missing amount is "0" here and is written
+                    ' as zero.
                     JISYFDW(86, OUTCNT) = If(J0011_1 >= 0, "0" & Math.Abs(Decimal.Parse(J0011_1)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(J0011_1)).ToString("000000000000"))
                     JISYFDW(87, OUTCNT) = If(J0012_1 >= 0, "0" & Math.Abs(Decimal.Parse(J0012_1)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(J0012_1)).ToString("000000000000"))
                     JISYFDW(88, OUTCNT) = If(J0013_1 >= 0, "0" & Math.Abs(Decimal.Parse(J0013_1)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(J0013_1)).ToString("000000000000"))

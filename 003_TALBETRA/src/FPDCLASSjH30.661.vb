@@ -95,7 +95,10 @@ Partial Public Class FPDCLASSjH30
                     ' New String(10) has 11 elements (0 to 10), and only 0 to 9 are filled. G2
                     ' below has 9, and only 0 to 7 are filled.
                     Dim G1 As String() = New String(10) {}
-                    ' With no matching row, every G1 entry stays Nothing.
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9}
+                        G1(k) = "0"
+                    Next
+                    ' With no matching row, every G1 entry keeps its start value.
                     If ds2.HasRows = True AndAlso ds2.Read = True Then
                         If IsDBNull(ds2("t1_J0001")) = False Then
                             G1(0) = ds2("t1_J0001")
@@ -136,6 +139,9 @@ Partial Public Class FPDCLASSjH30
                     If ds2 IsNot Nothing Then ds2.Dispose()
                     ds2 = dbj.ExecuteSql2(wSql)
                     Dim G2 As String() = New String(8) {}
+                    For k As Integer = 0 To 7
+                        G2(k) = "0"
+                    Next
                     If ds2.HasRows = True AndAlso ds2.Read = True Then
                         If IsDBNull(ds2("t1_J2501")) = False Then
                             G2(0) = ds2("t1_J2501")
@@ -220,8 +226,8 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(84, OUTCNT) = If(ds1("tb1_J0018") >= 0, "0" & Math.Abs(Decimal.Parse(ds1("tb1_J0018"))).ToString("000000000000"), "-" & (Math.Abs(Decimal.Parse(ds1("tb1_J0018")))).ToString("000000000000"))
                     JISYFDW(85, OUTCNT) = If(ds1("tb1_J0019") >= 0, "0" & Math.Abs(Decimal.Parse(ds1("tb1_J0019"))).ToString("000000000000"), "-" & (Math.Abs(Decimal.Parse(ds1("tb1_J0019")))).ToString("000000000000"))
                     JISYFDW(48, OUTCNT) = If(LenB(J_0001) < 10, J_0001 & New String(" ", 10 - LenB(J_0001)), J_0001)
-                    ' An entry left Nothing by a missing row or a null column compares as 0, and
-                    ' Decimal.Parse(Nothing) then throws, ending the whole run through the Catch.
+                    ' An amount missing through a missing row or a null column is "0" here and is
+                    ' written as zero.
                     JISYFDW(86, OUTCNT) = If(J_0011 >= 0, "0" & Math.Abs(Decimal.Parse(J_0011)).ToString("000000000000"), "-" & (Math.Abs(Decimal.Parse(J_0011))).ToString("000000000000"))
                     JISYFDW(87, OUTCNT) = If(J_0012 >= 0, "0" & Math.Abs(Decimal.Parse(J_0012)).ToString("000000000000"), "-" & (Math.Abs(Decimal.Parse(J_0012))).ToString("000000000000"))
                     JISYFDW(88, OUTCNT) = If(J_0013 >= 0, "0" & Math.Abs(Decimal.Parse(J_0013)).ToString("000000000000"), "-" & (Math.Abs(Decimal.Parse(J_0013))).ToString("000000000000"))

@@ -96,15 +96,18 @@ Partial Public Class FPDCLASSjH30
                     ' The total row is DIV 1 (the outer query). These six self-joins take DIV 2 to
                     ' 7 for the same NENDO, TCD, HCD and KBN, one table alias per breakdown row.
                     ' They are inner joins, so if any one of the six DIV rows is missing, no row
-                    ' comes back and every JBUF slot stays Nothing.
+                    ' comes back and every JBUF slot keeps its start value.
                     SQLSTR1 &= " AND t1.DIV=01+1 AND t2.DIV=02+1 AND t3.DIV=03+1 AND t4.DIV=04+1 AND t5.DIV=05+1 AND t6.DIV=06+1"
 
                     If dbReader1 IsNot Nothing Then dbReader1.Dispose()
                     dbReader1 = dbj.ExecuteSql2(SQLSTR1)
 
-                    ' Indexes 0 to 60 exist, but only 0 to 59 are filled. A slot left Nothing
-                    ' makes its field line below throw.
+                    ' Indexes 0 to 60 exist, but only 0 to 59 are filled. An amount slot left
+                    ' unfilled keeps "0" and is written as zero.
                     Dim JBUF() As String = New String(60) {}
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+                        JBUF(k) = "0"
+                    Next
 
                     Dim T0151() As String = New String(1) {}       '(14)
 
@@ -113,7 +116,7 @@ Partial Public Class FPDCLASSjH30
                         ' Slot layout is (alias number - 1) * 10 + column position, where J0001 is
                         ' position 0 and J0011 to J0019 are positions 1 to 9. For example,
                         ' t3_J0015 lands in JBUF(25). Only the first joined row is read, and a
-                        ' NULL column leaves its slot Nothing.
+                        ' NULL column leaves its slot at its start value.
                         If Not IsDBNull(dbReader1.Item("t1_J0001")) Then JBUF(0) = dbReader1.Item("t1_J0001")
                         If Not IsDBNull(dbReader1.Item("t1_J0011")) Then JBUF(1) = dbReader1.Item("t1_J0011")
                         If Not IsDBNull(dbReader1.Item("t1_J0012")) Then JBUF(2) = dbReader1.Item("t1_J0012")
@@ -294,7 +297,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader.Item("tb1_HCD") & " and TCD=" & dbReader.Item("tb1_TCD"))).ToString("0")                                  '保険者種別     2017/03/17　データ区分２２表記
                     ' Slot 140, on the line below, uses the maximum-stay value scaled by
                     ' 100000000, keeping eight fractional digits. For example, 3.5 becomes
-                    ' "0000350000000". If LBUF150 is Nothing, Decimal.Parse of it throws. The
+                    ' "0000350000000". A Nothing LBUF150 is read as 0 by the multiplication. The
                     ' count slots 47 to 53 are padded on the right with spaces to length 10 as
                     ' measured by modString.LenB. A value already 10 or longer is kept whole, not
                     ' cut.

@@ -111,7 +111,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' Six copies of the same table are joined on NENDO, TCD and HCD, one per
                     ' category. If any one of the six category rows is absent, the join yields no
-                    ' row at all, and every J slot stays Nothing.
+                    ' row at all, and every J slot keeps its start value.
                     strSQL2 += " FROM JISY08F41 As t1,JISY08F41 As t2,JISY08F41 As t3,JISY08F41 As t4,JISY08F41 As t5,JISY08F41 As t6"
 
                     strSQL2 += " WHERE t1.NENDO = t2.NENDO AND "
@@ -150,10 +150,13 @@ Partial Public Class FPDCLASSjH30
                     ' J0012, J0013, J0014, J0015, J0017, J0018, J0019. For example, t3_J0013 lands
                     ' in 2*9+3 = 21.
                     Dim J(6 * 9) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        J(k) = "0"
+                    Next
 
 
-                    ' When the detail query returns no rows, the J slots stay Nothing, and the
-                    ' formatting below still runs for this record.
+                    ' When the detail query returns no rows, the J slots keep their start value
+                    ' ("0" for the amounts), and the formatting below still runs for this record.
                     If objrd2.HasRows AndAlso objrd2.Read() Then
 
                         If IsDBNull(objrd2("t1_J0001")) = False Then
@@ -513,8 +516,7 @@ Partial Public Class FPDCLASSjH30
                     ' uses slots 101 to 108.
                     JISYFDW(48, OUTCNT) = If(LenB(A0281) < 10, A0281 + New String(" "c, 10 - LenB(A0281)), A0281) '名前漢字
 
-                    ' Decimal.Parse throws on Nothing, so a category value left unset above ends
-                    ' the whole run through the Catch.
+                    ' A category amount left unset above is "0" and is written as zero.
                     JISYFDW(85, OUTCNT) = If(A0311 >= 0, "0" & Math.Abs(Decimal.Parse(A0311)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(A0311)).ToString("000000000000"))
                     JISYFDW(86, OUTCNT) = If(A0321 >= 0, "0" & Math.Abs(Decimal.Parse(A0321)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(A0321)).ToString("000000000000"))
                     JISYFDW(87, OUTCNT) = If(A0331 >= 0, "0" & Math.Abs(Decimal.Parse(A0331)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(A0331)).ToString("000000000000"))

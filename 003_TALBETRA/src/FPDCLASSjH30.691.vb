@@ -103,11 +103,14 @@ Partial Public Class FPDCLASSjH30
                     If OdrData2 IsNot Nothing Then OdrData2.Dispose()
                     OdrData2 = dbj.ExecuteSql2(strSQL2)
 
-                    ' Gives 55 entries, indexes 0 to 54, all Nothing; index 54 is never filled.
+                    ' Gives 55 entries, indexes 0 to 54; index 54 is never filled.
                     ' Stage k column j lands at 9*(k-1)+j, with columns in the order J0001, J0011
                     ' to J0015, J0017 to J0019. So t3_J0013 goes to 9*2+3 = 21. A null column
-                    ' leaves its entry Nothing.
+                    ' leaves its entry at the start value ("0" for an amount).
                     ReDim stSet_1(54)
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        stSet_1(k) = "0"
+                    Next
                     If OdrData2.HasRows AndAlso OdrData2.Read() Then
                         If Not IsDBNull(OdrData2("t1_J0001")) Then
                             stSet_1(0) = CType(OdrData2("t1_J0001"), String)
@@ -389,8 +392,8 @@ Partial Public Class FPDCLASSjH30
                     ' A value of zero or more gets "0" and a negative one gets "-", followed by
                     ' twelve zero-padded digits of its magnitude, 13 characters in all. 1234
                     ' becomes "0000000001234" and -56 becomes "-000000000056". A magnitude over
-                    ' twelve digits prints in full and widens the field. An entry left Nothing
-                    ' makes Decimal.Parse throw, which ends the run through the Catch.
+                    ' twelve digits prints in full and widens the field. An amount left unset
+                    ' above is "0" and is written as zero.
                     JISYFDW(85, OUTCNT) = If(s1 >= 0, "0" & Math.Abs(Decimal.Parse(s1)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(s1)).ToString("000000000000"))
                     JISYFDW(86, OUTCNT) = If(s2 >= 0, "0" & Math.Abs(Decimal.Parse(s2)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(s2)).ToString("000000000000"))
                     JISYFDW(87, OUTCNT) = If(s3 >= 0, "0" & Math.Abs(Decimal.Parse(s3)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(s3)).ToString("000000000000"))

@@ -102,10 +102,13 @@ Partial Public Class FPDCLASSjH30
                     & " t1.DIV=1+26"
                     If OdDr2 IsNot Nothing Then OdDr2.Dispose()
                     OdDr2 = dbj.ExecuteSql2(SqlStr)
-                    ' An element stays Nothing when no row matches or the column is null.
-                    ' Decimal.Parse below then throws, so every selected insurer needs a
-                    ' non-null DIV=27 row here and a JISY08F42C row.
+                    ' When no row matches or a column is null, an element keeps its start value
+                    ' ("0" for those read by Decimal.Parse) and is written as zero below; the same
+                    ' holds for hifuyo when the JISY08F42C row is missing.
                     Dim tuuchi As String() = New String(9) {}
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8}
+                        tuuchi(k) = "0"
+                    Next
                     If OdDr2.HasRows AndAlso OdDr2.Read() Then
                         If Not IsDBNull(OdDr2("t1_J0001")) Then tuuchi(0) = OdDr2("t1_J0001")
                         If Not IsDBNull(OdDr2("t1_J0011")) Then tuuchi(1) = OdDr2("t1_J0011")
@@ -126,6 +129,9 @@ Partial Public Class FPDCLASSjH30
                     If OdDr2 IsNot Nothing Then OdDr2.Dispose()
                     OdDr2 = dbj.ExecuteSql2(SqlStr)
                     Dim hifuyo As String() = New String(7) {}
+                    For k As Integer = 0 To 6
+                        hifuyo(k) = "0"
+                    Next
                     If OdDr2.HasRows AndAlso OdDr2.Read() Then
                         If Not IsDBNull(OdDr2("t1_J3501")) Then hifuyo(0) = OdDr2("t1_J3501")
                         If Not IsDBNull(OdDr2("t1_J3502")) Then hifuyo(1) = OdDr2("t1_J3502")

@@ -101,9 +101,12 @@ Partial Public Class FPDCLASSjH30
                     cn2 = dbj.ExecuteSql2(sqlWork2)        'SQL文の実行
 
                     ' A new array for each summary row stops the previous insurer's values from
-                    ' carrying over. A slot stays Nothing when the detail row is missing or its
-                    ' column is null. Only slots 0 to 9 are used.
+                    ' carrying over. A slot keeps its start value ("0" for an amount) when the
+                    ' detail row is missing or its column is null. Only slots 0 to 9 are used.
                     ReDim w_ASY01(10)
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9}
+                        w_ASY01(k) = "0"
+                    Next
 
                     If cn2.HasRows AndAlso cn2.Read() Then
 
@@ -171,6 +174,9 @@ Partial Public Class FPDCLASSjH30
 
                     ' Reset for each row in the same way as w_ASY01. Only slots 0 to 7 are used.
                     ReDim w_ASY15(8)
+                    For k As Integer = 0 To 7
+                        w_ASY15(k) = "0"
+                    Next
 
                     If cn2.HasRows AndAlso cn2.Read() Then
 

@@ -102,7 +102,7 @@ Partial Public Class FPDCLASSjH30
                     ' Slot k*10+j holds category k+1. Here j is 0 for J0001 and 1 to 9 for J0011
                     ' to J0019. For example, t(23) is t3_J0013. Indexes 0 to 59 are used.
                     Dim t(60) As String
-                    For k0 As Integer = 0 To 48
+                    For k0 As Integer = 0 To 59
                         If k0 Mod 10 <> 0 Then t(k0) = "0"
                     Next
                     ' If there is no row, or an amount column is NULL, the matching slots keep

@@ -131,6 +131,9 @@ Partial Public Class FPDCLASSjH30
                     ' This is reallocated for every main row, so values from the previous insurer
                     ' never carry over. Eleven slots are made, but only 0-9 are filled.
                     ReDim WK総表1(10)
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9}
+                        WK総表1(k) = "0"
+                    Next
                     ' Only the first matching row is used.
                     If reader2.HasRows AndAlso reader2.Read() Then
                         If IsDBNull(reader2("t1_J0001")) = False Then
@@ -185,6 +188,9 @@ Partial Public Class FPDCLASSjH30
                     ' This is reallocated for every main row like WK総表1. Slots 0-7 feed fields
                     ' 95-102 in order.
                     ReDim WK総表2(8)
+                    For k As Integer = 0 To 7
+                        WK総表2(k) = "0"
+                    Next
                     If reader2.HasRows AndAlso reader2.Read() Then
                         If IsDBNull(reader2("t1_J2501")) = False Then
                             WK総表2(0) = reader2("t1_J2501")
@@ -212,9 +218,9 @@ Partial Public Class FPDCLASSjH30
                         End If
                     End If
 
-                    ' If the DIV 18 row or the JISY08F42A row is missing, or a column is NULL, its
-                    ' slot stays Nothing and the Decimal.Parse below throws, which fails the whole
-                    ' call. Slot 0 feeds text field 48. Slots 1-9 feed fields 86-94 in order.
+                    ' If the DIV 18 row or the JISY08F42A row is missing, or a column is NULL, an
+                    ' amount slot keeps "0" and is written as zero. Slot 0 feeds text field 48.
+                    ' Slots 1-9 feed fields 86-94 in order.
                     WK総表事業所区分 = WK総表1(0)
                     WK日計表事業所区分 = WK総表1(1)
                     WK給付実績表事業所区分 = WK総表1(2)

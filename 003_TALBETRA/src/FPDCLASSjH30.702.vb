@@ -82,10 +82,12 @@ Partial Public Class FPDCLASSjH30
 
                     Dim sJYOY() As String
                     ReDim sJYOY(9)
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8}
+                        sJYOY(k) = "0"
+                    Next
 
-                    ' Entries stay Nothing when there is no row or the field is null.
-                    ' Decimal.Parse below then fails and the whole call throws, so every field is
-                    ' required.
+                    ' Entries keep their start value ("0" for an amount) when there is no row or
+                    ' the field is null, and are written as zero below.
                     If MyReader2.HasRows = True AndAlso MyReader2.Read() Then
                         If Not IsDBNull(MyReader2("t1_J0001")) Then sJYOY(0) = MyReader2("t1_J0001")
                         If Not IsDBNull(MyReader2("t1_J0011")) Then sJYOY(1) = MyReader2("t1_J0011")
@@ -105,6 +107,9 @@ Partial Public Class FPDCLASSjH30
                     MyReader2 = dbj.ExecuteSql2(strSQL2)
                     Dim sT2JYOY() As String
                     ReDim sT2JYOY(7)
+                    For k As Integer = 0 To 6
+                        sT2JYOY(k) = "0"
+                    Next
                     If MyReader2.HasRows = True AndAlso MyReader2.Read() Then
                         If Not IsDBNull(MyReader2("t1_J3501")) Then sT2JYOY(0) = MyReader2("t1_J3501")
                         If Not IsDBNull(MyReader2("t1_J3502")) Then sT2JYOY(1) = MyReader2("t1_J3502")

@@ -102,9 +102,12 @@ Partial Public Class FPDCLASSjH30
                     ' to 6) and field f (1 to 9) sit at (c - 1) * 9 + (f - 1). For example,
                     ' t3_J0014 is c = 3, f = 5, so it lands at 2 * 9 + 4 = 22.
                     Dim HANTEI(54) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        HANTEI(k) = "0"
+                    Next
                     ' Only the first joined row is used. When there is no row, or a column is
-                    ' NULL, that HANTEI entry stays Nothing. It then reaches Decimal.Parse in the
-                    ' formatting below, which throws, and the whole run stops through the Catch.
+                    ' NULL, that HANTEI entry keeps its start value ("0" for an amount), which the
+                    ' formatting below writes as zero.
                     If sr2.Read Then
                         If IsDBNull(sr2.Item("t1_J0001")) = False Then
                             HANTEI(0) = sr2.Item("t1_J0001")

@@ -173,6 +173,9 @@ Partial Public Class FPDCLASSjH30
                     Dim vF20 As String
 
                     Dim vF2F3(8 - 1) As String
+                    For k As Integer = 0 To 6
+                        vF2F3(k) = "0"
+                    Next
                     If dataRead2.HasRows = True AndAlso dataRead2.Read() Then      'データがある場合
                         If Not IsDBNull(dataRead2("t1_J4501")) Then vF2F3(0) = dataRead2("t1_J4501")
                         If Not IsDBNull(dataRead2("t1_J4502")) Then vF2F3(1) = dataRead2("t1_J4502")

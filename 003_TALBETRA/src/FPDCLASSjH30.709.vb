@@ -106,7 +106,7 @@ Partial Public Class FPDCLASSjH30
                     loSQL = loSQL & "SELECT t1.J0001 As t1_J0001,t1.J0011 As t1_J0011,t1.J0012 As t1_J0012,t1.J0013 As t1_J0013,t1.J0014 As t1_J0014,t1.J0015 As t1_J0015,t1.J0016 As t1_J0016,t1.J0017 As t1_J0017,t1.J0018 As t1_J0018,t1.J0019 As t1_J0019,t2.J0001 As t2_J0001,t2.J0011 As t2_J0011,t2.J0012 As t2_J0012,t2.J0013 As t2_J0013,t2.J0014 As t2_J0014,t2.J0015 As t2_J0015,t2.J0016 As t2_J0016,t2.J0017 As t2_J0017,t2.J0018 As t2_J0018,t2.J0019 As t2_J0019,t3.J0001 As t3_J0001,t3.J0011 As t3_J0011,t3.J0012 As t3_J0012,t3.J0013 As t3_J0013,t3.J0014 As t3_J0014,t3.J0015 As t3_J0015,t3.J0016 As t3_J0016,t3.J0017 As t3_J0017,t3.J0018 As t3_J0018,t3.J0019 As t3_J0019,t4.J0001 As t4_J0001,t4.J0011 As t4_J0011,t4.J0012 As t4_J0012,t4.J0013 As t4_J0013,t4.J0014 As t4_J0014,t4.J0015 As t4_J0015,t4.J0016 As t4_J0016,t4.J0017 As t4_J0017,t4.J0018 As t4_J0018,t4.J0019 As t4_J0019,t5.J0001 As t5_J0001,t5.J0011 As t5_J0011,t5.J0012 As t5_J0012,t5.J0013 As t5_J0013,t5.J0014 As t5_J0014,t5.J0015 As t5_J0015,t5.J0016 As t5_J0016,t5.J0017 As t5_J0017,t5.J0018 As t5_J0018,t5.J0019 As t5_J0019,t6.J0001 As t6_J0001,t6.J0011 As t6_J0011,t6.J0012 As t6_J0012,t6.J0013 As t6_J0013,t6.J0014 As t6_J0014,t6.J0015 As t6_J0015,t6.J0016 As t6_J0016,t6.J0017 As t6_J0017,t6.J0018 As t6_J0018,t6.J0019 As t6_J0019"
                     ' The six aliases are inner-joined on year, prefecture and insurer. If any one
                     ' of the six band rows is missing, the query returns no row at all and every
-                    ' JJ slot stays Nothing.
+                    ' JJ slot keeps its start value.
                     loSQL = loSQL & " FROM JISY08F41B As t1,JISY08F41B As t2,JISY08F41B As t3,JISY08F41B As t4,JISY08F41B As t5,JISY08F41B As t6"
                     ' NENDO is written back as a quoted "yyyy/MM/dd" literal to match t1.NENDO. In
                     ' a .NET custom format "/" is the current culture's date separator, so the
@@ -122,10 +122,12 @@ Partial Public Class FPDCLASSjH30
                     ' to 10*(K-1)+9 in the order J0001, J0011 … J0019; for example, t3_J0015 lands
                     ' in JJ(25).
                     Dim JJ(60) As String
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+                        JJ(k) = "0"
+                    Next
                     If jisydr02.HasRows = True AndAlso jisydr02.Read() Then
-                        ' A NULL column leaves its slot Nothing. For the numeric fields that
-                        ' Nothing later reaches the sign test and Decimal.Parse, which throws, so
-                        ' a single NULL stops the whole run through the Catch.
+                        ' A NULL column leaves its slot at the start value ("0" for an amount),
+                        ' which is written as zero.
                         If IsDBNull(jisydr02("t1_J0001")) = False Then JJ(0) = CType(jisydr02("t1_J0001"), String)
                         If IsDBNull(jisydr02("t1_J0011")) = False Then JJ(1) = CType(jisydr02("t1_J0011"), String)
                         If IsDBNull(jisydr02("t1_J0012")) = False Then JJ(2) = CType(jisydr02("t1_J0012"), String)

@@ -102,7 +102,7 @@ Partial Public Class FPDCLASSjH30
                     ' Each DIV=31 row is expected to have matching rows with DIV 32 through 37
                     ' (01+31 … 06+31) for the same NENDO, TCD and HCD. These are inner joins, so
                     ' if any one of the six is absent the query returns no row and every slot of
-                    ' W_J0001 stays Nothing.
+                    ' W_J0001 keeps its start value.
                     strSubSQL &= " AND t1.DIV=01+31 AND t2.DIV=02+31 AND t3.DIV=03+31 AND t4.DIV=04+31 AND t5.DIV=05+31 AND t6.DIV=06+31"
                     If DR2 IsNot Nothing Then DR2.Dispose()
                     DR2 = dbj.ExecuteSql2(strSubSQL)
@@ -111,8 +111,12 @@ Partial Public Class FPDCLASSjH30
                     ' for DIV 31+k, at slot (k-1)*9 + column position. For example, t3 (DIV 34)
                     ' J0015 lands at 2*9+5 = 23. Slot 54 is never filled.
                     Dim W_J0001() As String = New String(54) {}
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8, 10, 11, 12, 13, 14, 16, 17, 19, 20, 21, 22, 23, 25, 26, 28, 29, 30, 31, 32, 34, 35, 37, 38, 39, 40, 41, 43, 44, 46, 47, 48, 49, 50, 52, 53}
+                        W_J0001(k) = "0"
+                    Next
                     If DR2.HasRows = True AndAlso DR2.Read() Then
-                        ' A NULL column leaves its slot as Nothing rather than storing DBNull.
+                        ' A NULL column leaves its slot at the start value ("0" for an amount)
+                        ' rather than storing DBNull.
                         If Not IsDBNull(DR2("t1_J0001")) Then W_J0001(0) = DR2("t1_J0001")
                         If Not IsDBNull(DR2("t1_J0011")) Then W_J0001(1) = DR2("t1_J0011")
                         If Not IsDBNull(DR2("t1_J0012")) Then W_J0001(2) = DR2("t1_J0012")

@@ -95,8 +95,11 @@ Partial Public Class FPDCLASSjH30
                     If drDB IsNot Nothing Then drDB.Dispose()
                     drDB = dbj.ExecuteSql2(strSQLSub)
                     Dim DB As String() = New String(9) {}
-                    ' When no DIV 39 row exists, every entry stays Nothing, and Decimal.Parse on
-                    ' Nothing throws, aborting the whole export. The same holds for a null column.
+                    For Each k As Integer In {1, 2, 3, 4, 5, 7, 8}
+                        DB(k) = "0"
+                    Next
+                    ' When no DIV 39 row exists, every entry keeps its start value ("0" for an
+                    ' amount), which is written as zero. The same holds for a null column.
                     If drDB.HasRows = True AndAlso drDB.Read() Then
                         If IsDBNull(drDB("t1_J0001")) <> True Then DB(0) = drDB("t1_J0001")
                         If IsDBNull(drDB("t1_J0011")) <> True Then DB(1) = drDB("t1_J0011")
@@ -119,6 +122,9 @@ Partial Public Class FPDCLASSjH30
                     If drDB IsNot Nothing Then drDB.Dispose()
                     drDB = dbj.ExecuteSql2(strSQLSub)
                     Dim DB3 As String() = New String(7) {}
+                    For k As Integer = 0 To 6
+                        DB3(k) = "0"
+                    Next
                     If drDB.HasRows = True AndAlso drDB.Read() Then
                         If IsDBNull(drDB("t1_J3501")) <> True Then DB3(0) = drDB("t1_J3501")
                         If IsDBNull(drDB("t1_J3502")) <> True Then DB3(1) = drDB("t1_J3502")

@@ -128,10 +128,13 @@ Partial Public Class FPDCLASSjH30
                     If dbDataReader IsNot Nothing Then dbDataReader.Dispose()
                     dbDataReader = dbj.ExecuteSql2(KeyParaSQL11)
 
-                    ' str and Ary_str start each row as Nothing in every slot. A slot stays
-                    ' Nothing when no DIV 9 or JISY09F22B row matches or a column is null.
-                    ' Decimal.Parse below then cannot parse it, and the Catch rethrows.
+                    ' str and Ary_str are made anew for each row, with "0" in every amount slot.
+                    ' A slot keeps that start value when no DIV 9 or JISY09F22B row matches or a
+                    ' column is null, and is written as zero.
                     ReDim str(10)
+                    For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9}
+                        str(k) = "0"
+                    Next
                     If dbDataReader.HasRows AndAlso dbDataReader.Read Then
                         If Not IsDBNull(dbDataReader("t1_J0001")) Then str(0) = dbDataReader("t1_J0001")
                         If Not IsDBNull(dbDataReader("t1_J0011")) Then str(1) = dbDataReader("t1_J0011")
@@ -155,6 +158,9 @@ Partial Public Class FPDCLASSjH30
                     dbDataReader = dbj.ExecuteSql2(KeyParaSQL11)
 
                     ReDim Ary_str(8)
+                    For k As Integer = 0 To 7
+                        Ary_str(k) = "0"
+                    Next
                     If dbDataReader.HasRows AndAlso dbDataReader.Read Then
                         If Not IsDBNull(dbDataReader("t1_J1501")) Then Ary_str(0) = dbDataReader("t1_J1501")
                         If Not IsDBNull(dbDataReader("t1_J1502")) Then Ary_str(1) = dbDataReader("t1_J1502")

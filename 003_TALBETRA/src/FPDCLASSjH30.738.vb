@@ -174,7 +174,7 @@ Partial Public Class FPDCLASSjH30
                         ' The same table is joined to itself six times, once per section. All six
                         ' rows must exist for the year, prefecture and insurer. If any one is
                         ' missing, the result is empty, HasRows is False, and every slot of s
-                        ' stays Nothing.
+                        ' keeps its start value.
                         sqlstr2 = sqlstr2 & " FROM JISY09F21B As t1,JISY09F21B As t2,JISY09F21B As t3,JISY09F21B As t4,JISY09F21B As t5,JISY09F21B As t6"
                         ' Only t1 is filtered to the current header row. The chain of equalities
                         ' ties t2 to t6 to the same NENDO, TCD and HCD. The codes are taken
@@ -207,8 +207,11 @@ Partial Public Class FPDCLASSjH30
                         ' t1 to t6 takes ten slots each: t1 uses 0 to 9, t2 uses 10 to 19, and so
                         ' on. In each group the J0001 name comes first and J0011 to J0019 follow.
                         ' For example, t3_J0014 lands in s(24). A NULL column, or an empty join,
-                        ' leaves its slot Nothing.
+                        ' leaves its slot at the start value ("0" for an amount).
                         Dim s() As String = New String(60) {}
+                        For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9, 11, 12, 13, 14, 15, 16, 18, 19, 21, 22, 23, 24, 25, 26, 28, 29, 31, 32, 33, 34, 35, 36, 38, 39, 41, 42, 43, 44, 45, 46, 48, 49, 51, 52, 53, 54, 55, 56, 58, 59}
+                            s(k) = "0"
+                        Next
 
 
                         '該当データあり
@@ -399,10 +402,9 @@ Partial Public Class FPDCLASSjH30
                         ' uses field 47 and fields 77 to 85. For example, t1 fills field 48 and
                         ' fields 86 to 94, and t6 fills field 53 and fields 131 to 139.
                         JISYFDW(48, OUTCNT) = CStr(If(modString.LenB(w項目_0001) < 10, w項目_0001 & Space(10 - modString.LenB(w項目_0001)), w項目_0001))                                               '68.団体名
-                        ' A section value left Nothing (a NULL column, or no joined section row)
-                        ' reaches Decimal.Parse and throws. That one missing value aborts the
-                        ' whole run through the Catch below, and True is never returned.
-                        ' Decimal.Parse also reads the text in the current culture.
+                        ' A section amount left unset (a NULL column, or no joined section row)
+                        ' is "0" and is written as zero. Decimal.Parse reads the text in the
+                        ' current culture.
                         JISYFDW(86, OUTCNT) = CStr(If(w項目_0011 >= 0, "0" & Math.Abs(Decimal.Parse(w項目_0011)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(w項目_0011)).ToString("000000000000")))              '01.計画対象区域内人口
                         JISYFDW(87, OUTCNT) = CStr(If(w項目_0012 >= 0, "0" & Math.Abs(Decimal.Parse(w項目_0012)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(w項目_0012)).ToString("000000000000")))              '02.処理区域内人口
                         JISYFDW(88, OUTCNT) = CStr(If(w項目_0013 >= 0, "0" & Math.Abs(Decimal.Parse(w項目_0013)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(w項目_0013)).ToString("000000000000")))              '03.処理区域内人口普及率

@@ -135,7 +135,7 @@ Partial Public Class FPDCLASSjH30
                     ODR2 = dbj.ExecuteSql2(SQLSTR2)
 
                     Dim cRU(15) As String
-                    For k As Integer = 0 To 8
+                    For k As Integer = 0 To 14
                         cRU(k) = "0"
                     Next
                     If ODR2.HasRows AndAlso ODR2.Read() Then

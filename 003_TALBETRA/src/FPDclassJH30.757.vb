@@ -108,12 +108,14 @@ Partial Public Class FPDCLASSjH30
                     Dim 項目B() As String ' 1回目投げ込み
                     ' This gives indexes 0 to 60. Table tN fills indexes (N-1)*10 through
                     ' (N-1)*10+9, in the order J0001 then J0011 to J0019, so t3_J0013 is index 23.
-                    ' A DBNull column leaves its entry Nothing.
+                    ' A DBNull column leaves its entry at the start value ("0" for an amount).
                     ReDim 項目B(60)
+                    For Each k As Integer In {1, 2, 3, 4, 5, 8, 9, 11, 12, 13, 14, 15, 18, 19, 21, 22, 23, 24, 25, 28, 29, 31, 32, 33, 34, 35, 38, 39, 41, 42, 43, 44, 45, 48, 49, 51, 52, 53, 54, 55, 58, 59}
+                        項目B(k) = "0"
+                    Next
 
                     ' Only the first joined row is used. If the join returns nothing, every 項目B
-                    ' entry stays Nothing, the Decimal.Parse calls below cannot parse them, and
-                    ' the run ends in the Catch.
+                    ' entry keeps its start value, and the amounts are written as zero.
                     If ObjCNtemp.HasRows AndAlso ObjCNtemp.Read() Then
 
                         If Not IsDBNull(ObjCNtemp("t1_J0001")) Then 項目B(0) = ObjCNtemp("t1_J0001")
