@@ -215,9 +215,8 @@ Partial Public Class FPDCLASSjH30
                     Dim HCD As String = If(ｌd_hcd = "", SQLRD("tb1_HCD"), ｌd_hcd)          '保険者コード
                     ' Padded to three digits, so 5 gives "005". Non-numeric text gives "000".
                     Dim HCD2 As String = Val(HCD).ToString("000")                           'H_INF DATA
-                    ' Record 1 reads Date.Today again instead of using T_DATE. A run across
-                    ' midnight can therefore stamp record 1 with a different date than records 2
-                    ' and 3 of the same row.
+                    ' Records 1, 2 and 3 all take T_DATE, so a run across midnight still stamps
+                    ' the three records of one row with the same date.
                     Dim T_DATE As String = Date.Today.ToString("yyMMdd")                    '帳票作成日()
                     ' Written as one character for 0 to 9. A value of 10 or more, or a negative
                     ' one, lengthens every record of this row.
@@ -248,7 +247,7 @@ Partial Public Class FPDCLASSjH30
                     '表識別
                     strLine = strLine & "01"
                     '帳票作成日()
-                    strLine = strLine & Date.Today.ToString("yyMMdd")
+                    strLine = strLine & T_DATE
                     '基礎率適用開始年月日（西暦）
                     strLine = strLine & Val(Refer2("保険者マスタ", "DIV", "HCD=" & SQLRD("tb1_HCD") & " and TCD=" & SQLRD("tb1_TCD"))).ToString("0")
                     'ブランク

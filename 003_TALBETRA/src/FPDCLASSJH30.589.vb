@@ -295,16 +295,16 @@ Partial Public Class FPDCLASSjH30
                     yymm = CStr(kjh)
                     '-------------------1------------------------
                     strOUT = ""
-                    ' Record 1 builds its header inline instead of using YY, tcd, SHIKUCHOSON, DD
-                    ' and TUKA. Records 2 and 3 use those variables, so both places must give the
-                    ' same values and must be changed together.
+                    ' Record 1 builds its header inline, except DD, instead of using YY, tcd,
+                    ' SHIKUCHOSON and TUKA. Records 2 and 3 use those variables, so both places
+                    ' must give the same values and must be changed together.
                     strOUT += DateTime.Parse(dr("tb1_NENDO")).ToString("yy")  '1.年度
                     strOUT += Val(dr("tb1_TCD")).ToString("00")  '2.都道府県番号
                     strOUT += Val(wHCD).ToString("000")  '3.支払基金郡市区番号
                     ' This is the record number within the group of three. Records 2 and 3 carry
                     ' "02" and "03" after the same year, prefecture and insurer fields.
                     strOUT += "01"
-                    strOUT += DateTime.Today.ToString("yyMMdd")  ' 5.書類作成年月日        2       N        2008/11/12
+                    strOUT += DD  ' 5.書類作成年月日        2       N        2008/11/12
                     strOUT += Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD") & " and TCD=" & dr("tb1_TCD"))).ToString("0")  ' 6.被再保険者被扶養者区分        1       N        2008/11/12
                     ' The 84 reserved spaces end the 100-character header: 2 + 2 + 3 + 2 + 6 + 1 +
                     ' 84.

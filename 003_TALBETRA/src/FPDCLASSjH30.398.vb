@@ -268,9 +268,9 @@ Partial Public Class FPDCLASSjH30
                     ' records. Every record starts with the same 16-character key: year 2,
                     ' prefecture 2, insurer 3, record type 2, date 6, DIV 1. 84 blanks follow, so
                     ' data always starts at character 101. Record 01 builds its key from fresh
-                    ' expressions, while records 02 to 04 reuse DataNENDO, DataTCD, DataHCDZERO,
-                    ' DataDate and DataDIV. A format change therefore has to be made in both
-                    ' places.
+                    ' expressions, except the date, while records 02 to 04 reuse DataNENDO,
+                    ' DataTCD, DataHCDZERO and DataDIV; all four take DataDate. A format change
+                    ' therefore has to be made in both places.
                     OUTtxt = ""
                     'レコードＩＤ(半角数字(２桁))
                     OUTtxt = OUTtxt & DateTime.Parse(dr_cmp("tb1_NENDO")).ToString("yy")
@@ -281,7 +281,7 @@ Partial Public Class FPDCLASSjH30
                     'データ内容(半角数字(２桁))
                     OUTtxt = OUTtxt & "01"
                     '処理年月日(半角数字(６桁))
-                    OUTtxt = OUTtxt & Date.Today.ToString("yyMMdd")
+                    OUTtxt = OUTtxt & DataDate
                     '入力区分(半角数字(１桁))
                     OUTtxt = OUTtxt & Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr_cmp("tb1_HCD") & " and TCD=" & dr_cmp("tb1_TCD"))).ToString("0")
                     '空白(半角空白(８４桁))

@@ -266,7 +266,7 @@ Partial Public Class FPDCLASSjH30
                     'bufの編集
                     buf = ""
                     ' Record 01 formats the key fields again rather than using strYY, strTCD,
-                    ' strHCD, strSakuseiDate and strDiv. Any change to a key field must be made
+                    ' strHCD and strDiv; only the date is strSakuseiDate. Any change to a key field must be made
                     ' here and in records 02 to 04 so that all four records of one row carry the
                     ' same key.
                     buf += Date.Parse(dr("tb1_NENDO")).ToString("yy")      'str識別情報
@@ -275,7 +275,7 @@ Partial Public Class FPDCLASSjH30
                     ' Record type, in columns 8 to 9. Records 02, 03 and 04 follow with the same
                     ' key layout.
                     buf += "01"     'strHOU
-                    buf += Date.Today.ToString("yyMMdd")     'strSakuseiDate
+                    buf += strSakuseiDate     'strSakuseiDate
                     buf += Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD") & " and TCD=" & dr("tb1_TCD"))).ToString("0")                   'strDiv
                     ' The key fields take 16 characters (2+2+3+2+6+1). These 84 spaces make the
                     ' data area of every record start at column 101.

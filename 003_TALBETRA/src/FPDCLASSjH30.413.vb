@@ -250,7 +250,7 @@ Partial Public Class FPDCLASSjH30
                     Dim hcd3 As String = Val(hcd).ToString("000")                                        '保険者番号（下３桁）
 
                     ' The run date is read once per row, so an export that runs across midnight
-                    ' can carry two dates. Record 01 reads the clock again rather than using this
+                    ' can carry two dates, but every record of one row, 01 included, uses this
                     ' value.
                     Dim shoridate = Date.Today.ToString("yyMMdd")                                                                                 '処理年月日
 
@@ -276,7 +276,7 @@ Partial Public Class FPDCLASSjH30
                 strRec = strRec & Val(dbReader("tb1_TCD")).ToString("00")                                                                  '都道府県番号
                 strRec = strRec & Val(hcd).ToString("000")
                 strRec = strRec & "01"
-                strRec = strRec & Date.Today.ToString("yyMMdd")                                                                                 '処理年月日
+                strRec = strRec & shoridate                                                                                 '処理年月日
                 strRec = strRec & Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader("tb1_HCD") & " and TCD=" & dbReader("tb1_TCD"))).ToString("0")                        '漢字区分（1:JIS漢字 2：その他）
                 strRec = strRec & Space(84)                                                                         '予備
                 ' The K0811 text is compared and parsed as a number. Zero takes the "0" sign, like

@@ -243,7 +243,7 @@ Partial Public Class FPDCLASSjH30
                     OUTSTR += Val(dbDataReader("tb1_TCD")).ToString("00")
                     OUTSTR += Val(ﾎｹﾝｼｬﾊﾞﾝｺﾞｳ).ToString("000") ' 保険者番号
                     OUTSTR += "01" ' 識別コード
-                    OUTSTR += Date.Today.ToString("yyMMdd")
+                    OUTSTR += DATE_SYOR
                     OUTSTR += Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbDataReader("tb1_HCD") & " and TCD=" & dbDataReader("tb1_TCD"))).ToString("0")
 
 

@@ -266,11 +266,11 @@ Partial Public Class FPDCLASSjH30
                     wHD1 += Date.Parse(rs("tb1_NENDO")).ToString("yy")
                     wHD1 += Val(rs("tb1_TCD")).ToString("00")
                     wHD1 += Val(work保険者).ToString("000")
-                    ' Record 01 builds its prefix inline from the same expressions that produced
-                    ' work年度 through work連番. Both must change together, or record 01 will disagree
+                    ' Record 01 builds its prefix inline, except the date (work出力日), from the same
+                    ' expressions that produced work年度 through work連番. Both must change together, or record 01 will disagree
                     ' with records 02 to 04 of the same row.
                     wHD1 += "01"
-                    wHD1 += Date.Today.ToString("yyMMdd")
+                    wHD1 += work出力日
                     wHD1 += Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD") & " and TCD=" & rs("tb1_TCD"))).ToString("0")
                     wHD1 += Space(84)
 

@@ -266,14 +266,14 @@ Partial Public Class FPDCLASSjH30
 
                     W1DATA = ""
 
-                    ' Record 01 computes its header fields again from the reader instead of using
-                    ' the W1 variables that records 02 to 04 use. Changing the header layout means
-                    ' changing both places.
+                    ' Record 01 computes its header fields, except the date, again from the reader
+                    ' instead of using the W1 variables that records 02 to 04 use. Changing the
+                    ' header layout means changing both places.
                     W1DATA = W1DATA & Date.Parse(CStr(myreader("tb1_NENDO"))).ToString("yy")
                     W1DATA = W1DATA & Val(myreader("tb1_TCD")).ToString("00")
                     W1DATA = W1DATA & Val(W1HCD).ToString("000")
                     W1DATA = W1DATA & W1JUNNO
-                    W1DATA = W1DATA & Date.Today.ToString("yyMMdd")
+                    W1DATA = W1DATA & W1DATE
 
                     W1DATA = W1DATA & Val(Refer2("保険者マスタ", "DIV", "HCD=" & myreader("tb1_HCD") & " and TCD=" & myreader("tb1_TCD"))).ToString("0")
 

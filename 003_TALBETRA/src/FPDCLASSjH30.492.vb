@@ -273,7 +273,7 @@ Partial Public Class FPDCLASSjH30
                     'レコード１： 
                     OUTtxt = ""
                     ' Record 1 rebuilds its header from the row by the same rules as wNENDO2,
-                    ' wTCD, wHCD, wSAKUSEIDATE and wDIV. Records 2 and 3 reuse those
+                    ' wTCD, wHCD and wDIV, and takes wSAKUSEIDATE. Records 2 and 3 reuse those
                     ' variables.
                     OUTtxt += Date.Parse(tb1("tb1_NENDO")).ToString("yy")
                     OUTtxt += Val(tb1("tb1_TCD")).ToString("00")
@@ -281,7 +281,7 @@ Partial Public Class FPDCLASSjH30
                     ' The record number comes next. Records 01, 02 and 03 of one row are
                     ' always written in this order.
                     OUTtxt += "01"
-                    OUTtxt += Date.Today.ToString("yyMMdd")
+                    OUTtxt += wSAKUSEIDATE
                     OUTtxt += Val(Refer2("保険者マスタ", "DIV", "HCD=" & tb1("tb1_HCD") & " and TCD=" & tb1("tb1_TCD"))).ToString("0")
 
                     ' The header takes 16 characters: year 2, prefecture 2, insurer 3, record

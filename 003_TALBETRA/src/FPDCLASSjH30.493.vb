@@ -256,15 +256,15 @@ Partial Public Class FPDCLASSjH30
 
                     '共通(1/2)項目
                     WW = ""
-                    ' Record 01 builds its header inline from the same sources as the variables
-                    ' above, while records 02 and 03 use the variables. A change to the header
-                    ' layout has to be made in both forms.
+                    ' Record 01 builds its header, except the date, inline from the same sources
+                    ' as the variables above, while records 02 and 03 use the variables. A change
+                    ' to the header layout has to be made in both forms.
                     WW = WW & DateTime.Parse(dr("tb1_NENDO")).ToString("yy")
                     WW = WW & Val(dr("tb1_TCD")).ToString("00")
                     WW = WW & Val(フ保険者番号).ToString("000")
                     ' Record number: 01, 02 and 03 mark the three records of one insurer.
                     WW = WW & "01"
-                    WW = WW & DateTime.Today.ToString("yyMMdd")
+                    WW = WW & ツ作成日
                     WW = WW & Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD") & " and TCD=" & dr("tb1_TCD"))).ToString("0")    '中間・見込()
                     ' The header is 2 + 2 + 3 + 2 + 6 + 1 = 16 characters, and these 84 spaces
                     ' bring it to 100, the same in all three records.

@@ -262,15 +262,14 @@ Partial Public Class FPDCLASSjH30
 
                     '１行目
                     strdata = ""
-                    ' Record 1 builds its header from the row directly and reads Date.Today again,
-                    ' while records 2 and 3 use the variables above. Any change to the header
-                    ' layout must be made in both places. A run that crosses midnight can give
-                    ' record 1 a different processing date than records 2 and 3.
+                    ' Record 1 builds its header from the row directly, except the date, which it
+                    ' takes from strHEADSHISETSU, while records 2 and 3 use the variables above.
+                    ' Any change to the header layout must be made in both places.
                     strdata = strdata & Date.Parse(CStr(WW("tb1_NENDO"))).ToString("yy")
                     strdata = strdata & Val(WW("tb1_TCD")).ToString("00")
                     strdata = strdata & Val(strHCD).ToString("000")
                     strdata = strdata & "01"   '表区分
-                    strdata = strdata & Date.Today.ToString("yyMMdd")  '処理年月日
+                    strdata = strdata & strHEADSHISETSU  '処理年月日
                     strdata = strdata & Val(Refer2("保険者マスタ", "DIV", "HCD=" & WW("tb1_HCD") & " and TCD=" & WW("tb1_TCD"))).ToString("0") '種別コード
                     ' These 84 spaces bring the header to 100 characters: year 2, prefecture 2,
                     ' insurer 3, record type 2, processing date 6, type code 1.

@@ -261,7 +261,7 @@ Partial Public Class FPDCLASSjH30
                     ' "01" to "03" number the three lines of one record; the rest of the
                     ' 16-character key repeats on each line.
                     strOUT += "01"
-                    strOUT += Date.Today.ToString("yyMMdd")
+                    strOUT += DAY
                     strOUT += Val(Refer2("保険者マスタ", "DIV", "HCD=" & dataReader("tb1_HCD") & " and TCD=" & dataReader("tb1_TCD"))).ToString("0")
                     strOUT += Space(84)
 

@@ -221,7 +221,7 @@ Partial Public Class FPDCLASSjH30
                     ' Pads to three digits, so 7 becomes "007". A number over 999 gives four
                     ' characters and shifts every later field.
                     strHCD = Val(strHCD).ToString("000")
-                    ' Read once per row and reused in records 02 and 03.
+                    ' Read once per row and reused in records 01, 02 and 03.
                     Dim strSakuseiDate As String = Date.Today.ToString("yyMMdd")
                     ' One digit. A DIV of 10 or more widens the header, and text that Val cannot
                     ' read as a number becomes 0.
@@ -232,14 +232,14 @@ Partial Public Class FPDCLASSjH30
                     ' is written.
                     Dim strセンター拠出基礎率按分額 As String = Refer2("基礎率", "率", "年度='" & objDR("tb1_NENDO") & "'" & " AND " & "区分コード" & "=" & "09") * 100000000
                     strLine = ""
-                    ' Record 01 recomputes year, prefecture, insurer, date and 区分 inline, while
-                    ' records 02 and 03 use the variables above. A change to any header format has
-                    ' to be made in both places.
+                    ' Record 01 recomputes year, prefecture, insurer and 区分 inline, while records
+                    ' 02 and 03 use the variables above; all three use strSakuseiDate. A change to
+                    ' any header format has to be made in both places.
                     strLine = strLine & DateTime.Parse(objDR("tb1_NENDO")).ToString("yy") '年度
                     strLine = strLine & Val(objDR("tb1_TCD")).ToString("00") '都道府県番号
                     strLine = strLine & Val(strHCD).ToString("000") '保険者番号
                     strLine = strLine & "01" 'レコード区分
-                    strLine = strLine & Date.Today.ToString("yyMMdd") '作成日
+                    strLine = strLine & strSakuseiDate '作成日
                     strLine = strLine & Val(Refer2("保険者マスタ", "DIV", "HCD=" & objDR("tb1_HCD") & " and TCD=" & objDR("tb1_TCD"))).ToString("0") '区分
                     ' The header is 16 characters: year 2, prefecture 2, insurer 3, record type 2,
                     ' creation date 6 and 区分 1. With these 84 spaces, amounts start at character

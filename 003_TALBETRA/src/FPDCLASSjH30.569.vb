@@ -293,14 +293,15 @@ Partial Public Class FPDCLASSjH30
                     '処理年月   N(2)   年(西暦末尾２桁)月   
                     '連合会コード   N(1)
                     TmpDt = TmpDt & Date.Parse(SelKIHON("tb1_NENDO")).ToString("yy")
-                    ' Record 01 builds its header inline. The values equal tdfken, hkno_3, shym
-                    ' and div used by records 02 and 03, so the two forms must be kept in step.
+                    ' Record 01 builds its header inline, except the date, which is shym. The
+                    ' values equal tdfken, hkno_3 and div used by records 02 and 03, so the two
+                    ' forms must be kept in step.
                     TmpDt = TmpDt & Val(SelKIHON("tb1_TCD")).ToString("00")
                     TmpDt = TmpDt & Val(hkno).ToString("000")
                     ' Record number. Records 02 and 03 put 02 and 03 in this same position.
                     TmpDt = TmpDt & "01"
-                    ' Same six characters as shym.
-                    TmpDt = TmpDt & Date.Today.ToString("yyMMdd")
+                    ' The same shym as records 02 and 03.
+                    TmpDt = TmpDt & shym
                     ' DIV is looked up again here. It fills one character only while the value
                     ' stays between 0 and 9.
                     TmpDt = TmpDt & Val(Refer2("保険者マスタ", "DIV", strKey)).ToString("0")

@@ -242,13 +242,13 @@ Partial Public Class FPDCLASSjH30
 
                     '各段ヘッダ
                     W1 = ""
-                    ' These lines recompute the same values as YY, TCD, W3, WDATE and W5. The
-                    ' prefix must stay identical on all three lines of a row.
+                    ' These lines recompute the same values as YY, TCD, W3 and W5, and reuse
+                    ' WDATE. The prefix must stay identical on all three lines of a row.
                     W1 = W1 & Date.Parse(OdbcDR.Item("tb1_NENDO")).ToString("yy")
                     W1 = W1 & Val(OdbcDR.Item("tb1_TCD")).ToString("00")
                     W1 = W1 & Val(WHCD).ToString("000")
                     W1 = W1 & "01"
-                    W1 = W1 & CDate(Date.Today()).ToString("yyMMdd")
+                    W1 = W1 & WDATE
                     W1 = W1 & Val(Refer2("保険者マスタ", "DIV", "HCD=" & OdbcDR.Item("tb1_HCD") & " and TCD=" & OdbcDR.Item("tb1_TCD"))).ToString("0")
                     ' The prefix is 2+2+3+2+6+1 = 16 characters. These 84 spaces make it 100, so
                     ' the numeric fields start at column 101 on all three lines.

@@ -312,15 +312,15 @@ Partial Public Class FPDCLASSjH30
                     ' Cleared for each row so each Write carries only the current insurer-year.
                     SR2 = ""
 
-                    ' Record 01 builds its key fields itself: year, prefecture, insurer, today's
-                    ' date and DIV. It uses the same sources as strNENDO, ZZSHICHOSON,
-                    ' strHOKENSHA, matidate and strKD. A change to one set has to be repeated in
+                    ' Record 01 builds its key fields itself, except the date, which is matidate:
+                    ' year, prefecture, insurer and DIV. It uses the same sources as strNENDO,
+                    ' ZZSHICHOSON, strHOKENSHA and strKD. A change to one set has to be repeated in
                     ' the other so the three records share one key.
                     SR2 += Date.Parse(objrs.Item("tb1_NENDO")).ToString("yy")
                     SR2 += Val(objrs.Item("tb1_TCD")).ToString("00")
                     SR2 += Val(ZZHOKENSHA).ToString("000")
                     SR2 += "01"
-                    SR2 += Date.Today.ToString("yyMMdd")
+                    SR2 += matidate
                     ' DIV is written as one digit; a value of 10 or more takes two characters and
                     ' shifts the rest. Val turns non-numeric text into 0.
                     SR2 += Val(Refer2("保険者マスタ", "DIV", _

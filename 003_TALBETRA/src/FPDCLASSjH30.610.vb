@@ -280,16 +280,16 @@ Partial Public Class FPDCLASSjH30
 
                     '文字型に再セット
                     wkSTR = ""
-                    ' Record 01 builds its header inline from the same sources as the sw variables
-                    ' above. Any change to the header format must be made in both places, or
-                    ' record 01 will no longer match records 02 and 03.
+                    ' Record 01 builds its header, except sw作成日, inline from the same sources as
+                    ' the sw variables above. Any change to the header format must be made in both
+                    ' places, or record 01 will no longer match records 02 and 03.
                     wkSTR = wkSTR & Date.Parse(rs("tb1_NENDO")).ToString("yy")   '年
                     wkSTR = wkSTR & Val(rs("tb1_TCD")).ToString("00")   '都道府県番号
                     wkSTR = wkSTR & Val(sw保険者番号).ToString("000")   '保険者番号
                     ' The type code tells the three records of a block apart: 01 here, then 02 and
                     ' 03 below.
                     wkSTR = wkSTR & "01"   'データ種別コード
-                    wkSTR = wkSTR & Date.Today.ToString("yyMMdd")   '作成日
+                    wkSTR = wkSTR & sw作成日   '作成日
                     wkSTR = wkSTR & Val(Refer2("保険者マスタ", "DIV", _
                                     "HCD=" & rs("tb1_HCD") & " and TCD=" & rs("tb1_TCD"))).ToString("0")   '新保険者番号
 

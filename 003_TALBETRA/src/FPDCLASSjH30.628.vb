@@ -249,9 +249,9 @@ Partial Public Class FPDCLASSjH30
                     WW_DATA = ""
                     'データ共通部
                     nenGetu = Date.Parse(SR("tb1_NENDO"))
-                    ' Record 1 builds its header inline. It must come out identical to seinen,
-                    ' tcd, hcd, nendo and f予, which records 2 and 3 reuse, or the three lines for
-                    ' one insurer will disagree.
+                    ' Record 1 builds its header inline, except the date, which is nendo. It must
+                    ' come out identical to seinen, tcd, hcd and f予, which records 2 and 3 reuse,
+                    ' or the three lines for one insurer will disagree.
                     WW_DATA += nenGetu.ToString("yy")
                     WW_DATA += Val(SR("tb1_TCD")).ToString("00")
                     WW_DATA += Val(hcdWk).ToString("000")
@@ -259,7 +259,7 @@ Partial Public Class FPDCLASSjH30
                     ' row.
                     WW_DATA += "01"
                     nenGetu = Date.Today
-                    WW_DATA += nenGetu.ToString("yyMMdd")
+                    WW_DATA += nendo
                     WW_DATA += Val(Refer2("保険者マスタ", "DIV", "HCD=" & SR("tb1_HCD") & " and TCD=" & SR("tb1_TCD"))).ToString("0")
                     ' Every record starts with a 16-character header and then 84 spaces, so the
                     ' numeric fields begin at column 101. The header holds the year (2),

@@ -321,7 +321,7 @@ Partial Public Class FPDCLASSjH30
                     ' Record identifier "01" marks the first of the three records written per row.
                     ' The second and third use "02" and "03".
                     x = x & "01"
-                    x = x & Date.Today.ToString("yyMMdd")
+                    x = x & データ作成年月日
                     ' The same lookup as DIV above, repeated, so it yields the same character the
                     ' second and third records use.
                     x = x & Val(Refer2("保険者マスタ", "DIV", "HCD=" & cmd("tb1_HCD") & " and TCD=" & cmd("tb1_TCD"))).ToString("0")

@@ -209,7 +209,7 @@ Partial Public Class FPDCLASSjH30
                     ' Three digits, so 5 becomes "005". A code above 999 widens the field and
                     ' shifts the rest of the record.
                     Dim hokensya_bangou As String = Val(hokensya).ToString("000")
-                    ' The date stamped in records 2 and 3 is the run date, taken once per row.
+                    ' The date stamped in records 1, 2 and 3 is the run date, taken once per row.
                     SYMD = Date.Today
                     Dim S_nennn As String = SYMD.ToString("yyMMdd")
                     ' One digit. A DIV of 10 or more widens the header, and a non-numeric result
@@ -226,16 +226,16 @@ Partial Public Class FPDCLASSjH30
                     '①レコード
                     ' Hコード
                     OTXT = ""
-                    ' Record 1 builds its header inline, while records 2 and 3 reuse tai_nen,
-                    ' tsyubetu, hokensya_bangou, S_nennn and taisyou_syubetu. Both forms must stay
-                    ' identical so the three records of a row share one key.
+                    ' Record 1 builds its header inline, except S_nennn, while records 2 and 3
+                    ' reuse tai_nen, tsyubetu, hokensya_bangou, S_nennn and taisyou_syubetu. Both
+                    ' forms must stay identical so the three records of a row share one key.
                     OTXT = OTXT & Date.Parse(reader("tb1_NENDO")).ToString("yy")
                     OTXT = OTXT & Val(reader("tb1_TCD")).ToString("00")
                     OTXT = OTXT & Val(hokensya).ToString("000")
 
                     ' Record number. Records 02 and 03 follow with the same key.
                     OTXT = OTXT & "01"
-                    OTXT = OTXT & Date.Today.ToString("yyMMdd")
+                    OTXT = OTXT & S_nennn
                     OTXT = OTXT & Val(Refer2("保険者マスタ", "DIV", "HCD=" & reader("tb1_HCD") & " and TCD=" & reader("tb1_TCD"))).ToString("0")
                     ' The header is 16 columns: year 2, prefecture 2, insurer 3, record number 2,
                     ' date 6 and DIV 1. These 84 spaces bring it to 100, where the numeric fields

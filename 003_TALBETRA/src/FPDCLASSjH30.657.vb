@@ -309,7 +309,7 @@ Partial Public Class FPDCLASSjH30
                     strSelect = strSelect & "01"
 
                     '作成日付 6  作成日付＝当処理年月　　処理年月yymmdd
-                    strSelect = strSelect & Date.Today.ToString("yyMMdd")
+                    strSelect = strSelect & cSHORIYY
                     'DIV
                     strSelect = strSelect & Val(Refer2("保険者マスタ", "DIV", "HCD=" & MyReader("tb1_HCD") & " and TCD=" & MyReader("tb1_TCD"))).ToString("0")
                     '予備

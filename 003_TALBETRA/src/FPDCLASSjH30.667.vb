@@ -217,13 +217,14 @@ Partial Public Class FPDCLASSjH30
                     LINE = ""
                     ' This builds the same 16-character prefix that records 02 and 03 take from
                     ' the W variables: year (2), prefecture (2), insurer (3), record type (2),
-                    ' today as yyMMdd (6) and DIV (1). It repeats the lookups instead of reusing
-                    ' those variables, so the two must be kept in step.
+                    ' today as yyMMdd (6) and DIV (1). It takes the date from W現在年月日 but
+                    ' repeats the other lookups instead of reusing those variables, so the two
+                    ' must be kept in step.
                     LINE = LINE & Date.Parse(datareadlogin("tb1_NENDO")).ToString("yy")
                     LINE = LINE & Val(datareadlogin("tb1_TCD")).ToString("00")
                     LINE = LINE & Val(w新保険者番号).ToString("000")
                     LINE = LINE & "01"
-                    LINE = LINE & Date.Today.ToString("yyMMdd")
+                    LINE = LINE & W現在年月日
                     LINE = LINE & Val(Refer2("保険者マスタ", "DIV", "HCD=" & datareadlogin("tb1_HCD") & " and TCD=" & datareadlogin("tb1_TCD"))).ToString("0")
                     ' 84 spaces bring every record to 100 characters before its first amount.
                     LINE = LINE & New String(" "c, 84)

@@ -239,7 +239,7 @@ Partial Public Class FPDCLASSjH30
                     '④：レコード番号
                     x = x & "01"
                     '⑤：作成年月日
-                    x = x & DateTime.Today.ToString("yyMMdd") '
+                    x = x & W作成年月日 '
                     '⑥：証券種類
                     x = x & Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD") & " and TCD=" & dr("tb1_TCD"))).ToString("0")
                     '⓻：空白

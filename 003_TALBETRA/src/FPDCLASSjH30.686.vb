@@ -296,15 +296,15 @@ Partial Public Class FPDCLASSjH30
                     ' The key part is year (2), prefecture (2), insurer (3), record type (2),
                     ' processing date yyMMdd (6) and insurer class (1), 16 characters in all,
                     ' padded by 84 spaces to 100. The year column must parse as a date, and only
-                    ' its two-digit year is kept. Record 01 builds these values inline, and they
-                    ' must stay equal to the p1_ values used by records 02 and 03. The class uses
-                    ' format "0", so a class of 10 or more takes two characters and widens the
-                    ' line.
+                    ' its two-digit year is kept. Record 01 builds these values inline, except
+                    ' the date, which is p1_処理年月日, and they must stay equal to the p1_ values
+                    ' used by records 02 and 03. The class uses format "0", so a class of 10 or
+                    ' more takes two characters and widens the line.
                     stOUTrec = stOUTrec & Date.Parse(RS("tb1_NENDO")).ToString("yy")
                     stOUTrec = stOUTrec & Val(RS("tb1_TCD")).ToString("00")
                     stOUTrec = stOUTrec & Val(w保険者番号).ToString("000")
                     stOUTrec = stOUTrec & "01"
-                    stOUTrec = stOUTrec & Date.Today.ToString("yyMMdd")
+                    stOUTrec = stOUTrec & p1_処理年月日
                     ' This is the same lookup as p1_保険者区分 and must give the same digit as records
                     ' 02 and 03.
                     stOUTrec = stOUTrec & Val(Refer2("保険者マスタ", "DIV", "HCD=" & RS("tb1_HCD") & " and TCD=" & RS("tb1_TCD"))).ToString("0")

@@ -271,12 +271,12 @@ Partial Public Class FPDCLASSjH30
                     ' test and Decimal.Parse below convert it back to a number.
                     TEKIYO = Refer2("基礎率", "率", "年度='" & dr("tb1_NENDO") & "'" & " AND " & "区分コード" & "=" & "09") * 100000000
 
-                    ' This header repeats NENDO, TCD, HCD, NDATE and HDIV inline instead of using
-                    ' the variables. It must stay identical to the prefix written for records 02
-                    ' and 03.
+                    ' This header repeats NENDO, TCD, HCD and HDIV inline instead of using the
+                    ' variables, but takes the date from NDATE. It must stay identical to the
+                    ' prefix written for records 02 and 03.
                     OutString = ""
                     '区分コード
-                    OutString = OutString & DateTime.Parse(dr("tb1_NENDO")).ToString("yy") & TCD & Val(wHCD).ToString("000") & "01" & DateTime.Today.ToString("yyMMdd") & Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD") & " and TCD=" & dr("tb1_TCD"))).ToString("0") & New String(" "c, 84)
+                    OutString = OutString & DateTime.Parse(dr("tb1_NENDO")).ToString("yy") & TCD & Val(wHCD).ToString("000") & "01" & NDATE & Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD") & " and TCD=" & dr("tb1_TCD"))).ToString("0") & New String(" "c, 84)
 
                     ' Each amount takes 13 characters: a sign character ("0" when zero or
                     ' positive, "-" when negative) followed by the absolute value padded to 12

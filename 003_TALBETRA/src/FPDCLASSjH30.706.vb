@@ -230,11 +230,11 @@ Partial Public Class FPDCLASSjH30
 
                     ''基礎率を取得
                     JsRate = Refer2("基礎率", "率", "年度='" & tdbReader("tb1_NENDO") & "' AND " & "区分コード" & "=" & "09") * 100000000 + 0
-                    ' Record 01 builds its key inline instead of taking it from the w_ variables
-                    ' used by records 02 and 03. Both paths must produce the same year,
-                    ' prefecture, insurer, date and burden class, so that the three records of one
-                    ' row share one key.
-                    OUTSTR = "" : OUTSTR += DateTime.Parse(tdbReader("tb1_NENDO")).ToString("yy") : OUTSTR += Val(tdbReader("tb1_TCD")).ToString("00") : OUTSTR += Val(w_HCD).ToString("000") : OUTSTR += "01" : OUTSTR += DateTime.Today.ToString("yyMMdd") : OUTSTR += Val(Refer2("保険者マスタ", "DIV", "HCD=" & tdbReader("tb1_HCD") & " and TCD=" & tdbReader("tb1_TCD"))).ToString("0")
+                    ' Record 01 builds its key, except the date (w_SKBCSV2), inline instead of
+                    ' taking it from the w_ variables used by records 02 and 03. Both paths must
+                    ' produce the same year, prefecture, insurer and burden class, so that the
+                    ' three records of one row share one key.
+                    OUTSTR = "" : OUTSTR += DateTime.Parse(tdbReader("tb1_NENDO")).ToString("yy") : OUTSTR += Val(tdbReader("tb1_TCD")).ToString("00") : OUTSTR += Val(w_HCD).ToString("000") : OUTSTR += "01" : OUTSTR += w_SKBCSV2 : OUTSTR += Val(Refer2("保険者マスタ", "DIV", "HCD=" & tdbReader("tb1_HCD") & " and TCD=" & tdbReader("tb1_TCD"))).ToString("0")
 
                     ' Every record is exactly 1024 characters before its CRLF. It starts with a
                     ' 16-character key: 2 year, 2 prefecture, 3 insurer, 2 record type, 6 creation

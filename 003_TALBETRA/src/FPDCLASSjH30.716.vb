@@ -266,15 +266,15 @@ Partial Public Class FPDCLASSjH30
                     ' Each row produces four records, types 01 to 04, each 1024 characters
                     ' followed by CRLF. The 16-character header is year 2, prefecture 2, insurer
                     ' 3, type 2, date 6, DIV 1, and 84 spaces follow it so data starts at column
-                    ' 101. Record 01 builds its header inline rather than from the w_ values, so a
-                    ' header change must be made in both places.
+                    ' 101. Record 01 builds its header, except the date (w_hdate), inline rather
+                    ' than from the w_ values, so a header change must be made in both places.
                     strLINE = ""
                     strLINE &= DateTime.Parse(dcReader("tb1_NENDO")).ToString("yy")
                     strLINE &= Val(dcReader("tb1_TCD")).ToString("00")
                     strLINE &= Val(w_hcd0).ToString("000")
                     strLINE &= "01"
 
-                    strLINE &= DateTime.Today.ToString("yyMMdd")
+                    strLINE &= w_hdate
 
                     strLINE &= Val(Refer2("保険者マスタ", "DIV", "HCD=" & dcReader("tb1_HCD") & " and TCD=" & dcReader("tb1_TCD"))).ToString("0")
 

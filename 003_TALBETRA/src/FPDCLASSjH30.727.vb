@@ -192,7 +192,7 @@ Partial Public Class FPDCLASSjH30
                     w_RESULT = w_RESULT & Val(DR01("tb1_TCD")).ToString("00")
                     w_RESULT = w_RESULT & Val(w_HCD).ToString("000")
                     w_RESULT = w_RESULT & "01"
-                    w_RESULT = w_RESULT & Date.Today.ToString("yyMMdd")
+                    w_RESULT = w_RESULT & w_works_date
                     w_RESULT = w_RESULT & Val(Refer2("保険者マスタ", "DIV",
                                                      "HCD=" & DR01("tb1_HCD") & " and TCD=" & DR01("tb1_TCD"))).ToString("0")
                     '空白設定

@@ -243,14 +243,14 @@ Partial Public Class FPDCLASSjH30
                     bw_Rate = Refer2("基礎率", "率", "年度='" & rsQuery.Item("tb1_NENDO") & "'" & " AND " & "区分コード" & "=" & "13") * 100000000 + 0
 
                     strOUT = ""
-                    ' Record 1 builds its header inline, while records 2 and 3 reuse the bw_
-                    ' values taken from the same sources. The three headers must stay identical,
-                    ' so a change here also belongs in the bw_ assignments above.
+                    ' Record 1 builds its header inline, except bw_Today, while records 2 and 3
+                    ' reuse the bw_ values taken from the same sources. The three headers must stay
+                    ' identical, so a change here also belongs in the bw_ assignments above.
                     strOUT += DateTime.Parse(rsQuery.Item("tb1_NENDO")).ToString("yy")
                     strOUT += Val(rsQuery.Item("tb1_TCD")).ToString("00")
                     strOUT += Val(bw_HCDSrc).ToString("000")
                     strOUT += "01"
-                    strOUT += Date.Today.ToString("yyMMdd")
+                    strOUT += bw_Today
                     strOUT += Val(Refer2("保険者マスタ", "DIV", "HCD=" & rsQuery.Item("tb1_HCD") & " and TCD=" & rsQuery.Item("tb1_TCD"))).ToString("0")
                     ' The header fields take 2+2+3+2+6+1 = 16 characters, and these 84 spaces
                     ' bring the header to 100. The first field therefore starts at character 101

@@ -275,8 +275,8 @@ Partial Public Class FPDCLASSjH30
 
                     '先頭部分
                     OutRecord = ""
-                    ' Record 1 builds its head again from the reader instead of using NENDO,
-                    ' FMTE_TCD, FMTE_HCD, SAKUSIN and n, which records 2 and 3 use. Both routes
+                    ' Record 1 builds its head, except SAKUSIN, again from the reader instead of
+                    ' using NENDO, FMTE_TCD, FMTE_HCD and n, which records 2 and 3 use. Both routes
                     ' must produce the same text, or the three records of one row will not share
                     ' the same key.
                     OutRecord &= DateTime.Parse(reader("tb1_NENDO")).ToString("yy")
@@ -285,7 +285,7 @@ Partial Public Class FPDCLASSjH30
                     ' The record number within the row's group; records 2 and 3 carry "02" and
                     ' "03".
                     OutRecord &= "01"
-                    OutRecord &= DateTime.Today.ToString("yyMMdd")
+                    OutRecord &= SAKUSIN
                     ' This is the same lookup as n. The division code must be 0 to 9 to stay one
                     ' character; a two-digit or negative value widens the head.
                     OutRecord &= Val(Refer2("保険者マスタ", "DIV", "HCD=" & reader("tb1_HCD") & " and TCD=" & reader("tb1_TCD"))).ToString("0")

@@ -201,7 +201,7 @@ Partial Public Class FPDCLASSjH30
                     ' digits and widens the key block.
                     Dim hokenjya_bangou3 As String = Val(hokenjya_bangou2).ToString("000")
                     mmyWRK = Date.Today
-                    ' Today's date as yyMMdd, six characters, shared by records 02 and 03.
+                    ' Today's date as yyMMdd, six characters, shared by records 01, 02 and 03.
                     Dim sakuseibi As String = mmyWRK.ToString("yyMMdd")
                     ' With format '0' DIV fills one character for 0 to 9; a value of 10 or more
                     ' widens the key block.
@@ -216,14 +216,15 @@ Partial Public Class FPDCLASSjH30
                     strWORK = ""
 
 
-                    ' Record 01 builds the same key inline instead of using the variables above,
-                    ' so a change to the key layout has to be made here and in records 02 and 03.
+                    ' Record 01 builds the same key, except sakuseibi, inline instead of using the
+                    ' variables above, so a change to the key layout has to be made here and in
+                    ' records 02 and 03.
                     strWORK &= CType(Date.Parse(dbReader("tb1_NENDO")), Date).ToString("yy")
                     strWORK &= Val(dbReader("tb1_TCD")).ToString("00")
                     strWORK &= Val(hokenjya_bangou2).ToString("000")
                     ' Record type: each row always produces 01, 02 and 03, in that order.
                     strWORK &= "01"
-                    strWORK &= Date.Today.ToString("yyMMdd")
+                    strWORK &= sakuseibi
                     strWORK &= Val(Refer2("保険者マスタ", "DIV", "HCD=" & dbReader("tb1_HCD") & " and TCD=" & dbReader("tb1_TCD"))).ToString("0")
                     ' The key block is 16 characters (year 2, prefecture 2, insurer 3, record type
                     ' 2, date 6, DIV 1); these 84 spaces bring it to 100 in all three records.

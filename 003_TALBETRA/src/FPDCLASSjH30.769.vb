@@ -245,14 +245,15 @@ Partial Public Class FPDCLASSjH30
 
                     ' Prefix layout: columns 1-2 hold the two-digit year, 3-4 the prefecture, 5-7
                     ' the insurer, 8-9 the record number, 10-15 the run date, and 16 DIV. Record 1
-                    ' builds this prefix inline from the same sources as 年, 都道府, 広域管理者, 対象年月 and
-                    ' ID区分, while records 2 and 3 reuse those variables. The three prefixes of one
-                    ' row are expected to match, so a change here must also be made there.
+                    ' builds this prefix inline, except the date (対象年月), from the same sources as
+                    ' 年, 都道府, 広域管理者 and ID区分, while records 2 and 3 reuse those variables.
+                    ' The three prefixes of one row are expected to match, so a change here must
+                    ' also be made there.
                     OUTPUT += Date.Parse(readODBC("tb1_NENDO")).ToString("yy")
                     OUTPUT += Val(readODBC("tb1_TCD")).ToString("00")
                     OUTPUT += Val(保険者).ToString("000")
                     OUTPUT += "01"
-                    OUTPUT += System.DateTime.Today.ToString("yyMMdd")
+                    OUTPUT += 対象年月
                     OUTPUT += Val(Refer2("保険者マスタ", "DIV", "HCD=" & readODBC("tb1_HCD") & " and TCD=" & readODBC("tb1_TCD"))).ToString("0")
                     ' Columns 17 to 100 are blank in every record. The first data field therefore
                     ' starts at column 101, and each later field starts 13 columns further on, so

@@ -270,14 +270,15 @@ Partial Public Class FPDCLASSjH30
 
                     '1行目
                     WW_GYOU1 = ""
-                    ' Record 1 builds its header inline instead of using WW_NENDO21 through
-                    ' WW_DIV, which records 2 to 6 use. The two sets of expressions must be
-                    ' changed together, or record 1 will carry a different header from the rest.
+                    ' Record 1 builds its header inline, except WW_TODAY21, instead of using
+                    ' WW_NENDO21 through WW_DIV, which records 2 to 6 use. The two sets of
+                    ' expressions must be changed together, or record 1 will carry a different
+                    ' header from the rest.
                     WW_GYOU1 += Date.Parse(dr("tb1_NENDO")).ToString("yy")									'作成年度
                     WW_GYOU1 += Val(dr("tb1_TCD")).ToString("00")											'都道府県番号
                     WW_GYOU1 += Val(WW_HCD).ToString("000")													'旧保険者番号
                     WW_GYOU1 += "01"																'レコード区分
-                    WW_GYOU1 += Date.Today.ToString("yyMMdd")												'作成年月日
+                    WW_GYOU1 += WW_TODAY21												'作成年月日
                     WW_GYOU1 += Val(Refer2("保険者マスタ", "DIV", "HCD=" & dr("tb1_HCD") & " and TCD=" & dr("tb1_TCD"))).ToString("0")	'地域：保険者区分
 
                     ' The header is 16 characters: year 2, prefecture 2, insurer 3, record kind 2,

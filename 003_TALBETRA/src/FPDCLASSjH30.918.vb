@@ -212,8 +212,8 @@ Partial Public Class FPDCLASSjH30
                     Dim wdate As Date = r("tb1_NENDO")
 
                     ' These hold the header parts shared by records 02 to 04. Record 01 builds
-                    ' the same parts inline with the same expressions, so a change to one must
-                    ' be made to both.
+                    ' the same parts, except the date, which is strHENKO_date, inline with the
+                    ' same expressions, so a change to one must be made to both.
                     Dim strYY, strTCD, strHCD, strHCD2, strSEQ, strHENKO_date, strCODE2 As String
 
                     '年度　1-2
@@ -256,7 +256,7 @@ Partial Public Class FPDCLASSjH30
                     wdata = wdata & "01"
 
                     '変更年月日 13-18
-                    wdata = wdata & DateTime.Today.ToString("yyMMdd")
+                    wdata = wdata & strHENKO_date
                     '事業区分　     19
                     wdata = wdata & Val(Refer2("保険者マスタ", "DIV", "HCD=" & r("tb1_HCD") & " and TCD=" & r("tb1_TCD"))).ToString("0")
 

@@ -197,13 +197,14 @@ Partial Public Class FPDCLASSjH30
 
                     '会計年度ＨＤ
                     strOUT = ""
-                    ' Record 01 rebuilds the same key as KEY_0 to KEY_4 instead of using them. The
-                    ' two must stay identical, or record 01 will disagree with records 02 to 06.
+                    ' Record 01 rebuilds the same key as KEY_0 to KEY_4 instead of using them,
+                    ' except the date, which is KEY_3. The two must stay identical, or record 01
+                    ' will disagree with records 02 to 06.
                     strOUT &= Date.Parse(objcmd.Item("tb1_NENDO")).ToString("yy")   '年度
                     strOUT &= Val(objcmd.Item("tb1_TCD")).ToString("00")  '都道府県番号
                     strOUT &= Val(KEY_98).ToString("000")             '保険者番号
                     strOUT &= "01"                                    'レコードシーケンス番号
-                    strOUT &= Date.Today.ToString("yyMMdd")           '作成月日
+                    strOUT &= KEY_3           '作成月日
                     strOUT &= Val(Refer2("保険者マスタ", "DIV", "HCD=" & objcmd.Item("tb1_HCD") & " and TCD=" & objcmd.Item("tb1_TCD"))).ToString("0") '集計区分
                     ' The key is 2+2+3+2+6+1 = 16 characters, and 84 spaces bring the record to
                     ' column 100.

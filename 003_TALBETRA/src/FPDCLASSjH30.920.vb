@@ -230,7 +230,7 @@ Partial Public Class FPDCLASSjH30
 
                     '選択した保険者コードを作成する
                     wHCD = Microsoft.VisualBasic.Val(wHCD).ToString("000")
-                    ' The creation date is today's date and is shared by records 2 to 4 of this
+                    ' The creation date is today's date and is shared by records 1 to 4 of this
                     ' row.
                     wSAKUSEI = DateTime.Today.ToString("yyMMdd")
                     ' DIV is looked up by HCD and TCD and padded to one digit. Val of an empty or
@@ -246,16 +246,16 @@ Partial Public Class FPDCLASSjH30
 
                     '*** レコード'1' 
                     str += DateTime.Parse(rs("tb1_NENDO")).ToString("yy")
-                    ' Record 1 rebuilds its header from the row instead of reusing wNENDO to
-                    ' wKUBUN. It must come out identical to the header of records 2 to 4, so any
-                    ' change to one header has to be made to both.
+                    ' Record 1 rebuilds its header, except wSAKUSEI, from the row instead of
+                    ' reusing wNENDO to wKUBUN. It must come out identical to the header of
+                    ' records 2 to 4, so any change to one header has to be made to both.
                     str += Microsoft.VisualBasic.Val(rs("tb1_TCD")).ToString("00")
                     ' wHCD is already three digits, so this only repeats the padding: "007" gives
                     ' 7, which gives "007" again.
                     str += Microsoft.VisualBasic.Val(wHCD).ToString("000")
                     ' The record number: record k carries the columns whose names end in k.
                     str += "01"
-                    str += DateTime.Today.ToString("yyMMdd")
+                    str += wSAKUSEI
                     str += Microsoft.VisualBasic.Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD") & " and TCD=" & rs("tb1_TCD"))).ToString("0")
                     'preserve space
                     str += New String(" "c, 84)

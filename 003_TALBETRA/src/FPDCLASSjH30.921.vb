@@ -174,16 +174,16 @@ Partial Public Class FPDCLASSjH30
                     ''レコード区分 １レコード目
                     OutDATA = ""
                     ' These six values must format exactly like the wHOUKOKU_NENDO, wTCD,
-                    ' WHCD_NAME, wCREATE_DATE and wDIV variables used for record 2. Together they
-                    ' make the 16-character key (2+2+3+2+6+1), and the 84 spaces bring the header
-                    ' to 100.
+                    ' WHCD_NAME and wDIV variables used for record 2; the date is wCREATE_DATE
+                    ' itself. Together they make the 16-character key (2+2+3+2+6+1), and the 84
+                    ' spaces bring the header to 100.
                     OutDATA += Date.Parse(rs("tb1_NENDO")).ToString("yy")                                                           '報告年度
                     OutDATA += Val(rs("tb1_TCD")).ToString("00")                                                                    '道府県コード
                     ' The insurer number is the old number from the master when one exists, so
                     ' both records carry the same number.
                     OutDATA += Val(wHCD).ToString("000")                                                                            '保険者番号
                     OutDATA += "01"                                                                                                 'レコード区分
-                    OutDATA += Date.Today.ToString("yyMMdd")                                                                        '作成年月日
+                    OutDATA += wCREATE_DATE                                                                        '作成年月日
                     OutDATA += Val(Refer2("保険者マスタ", "DIV", "HCD=" & rs("tb1_HCD") & " and TCD=" & rs("tb1_TCD"))).ToString("0")
                     OutDATA += Space(84)                                                                                            '予備項目（スペース：半角文字）
                     ' Each amount or count field is 13 characters: "0" for zero or positive, "-"
