@@ -5,6 +5,7 @@ Partial Public Class FPDCLASSjH30
         ' is missing or any step throws. Returns True when no line matches, or when at least one
         ' matching record was stored. The file is read whole, and matches are counted first so the
         ' table grows only once.
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             DJIY0701F03 = False
             If System.IO.File.Exists(gFILE) = False Then
@@ -52,6 +53,7 @@ Partial Public Class FPDCLASSjH30
             If JISYFDW2 Is Nothing Then
                 ' On the first call, LastLine matches give rows 0 to LastLine - 1.
                 ReDim JISYFDW2(200, LastLine - 1)
+                wKEEP = -1
                 idx = 0
             Else
                 ' idx is the old row count, which is the first new row. Example: 5 stored rows and
@@ -60,6 +62,7 @@ Partial Public Class FPDCLASSjH30
                 ' change it.
                 idx = JISYFDW2.GetLength(1)
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + LastLine)
+                wKEEP = idx
             End If
             '****************************************
             For I As Integer = 0 To vntCsvData.Length - 1
@@ -143,8 +146,13 @@ Partial Public Class FPDCLASSjH30
             End If
             Exit Function
         Catch ex As Exception
-            ' If this runs after the table has grown, the table stays grown. Rows stored before
-            ' the failure remain, and new rows not reached remain Nothing.
+            ' If this runs after the table has grown, the table is put back as it was before the
+            ' call.
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             DJIY0701F03 = False
         Finally
         End Try
@@ -157,6 +165,7 @@ Partial Public Class FPDCLASSjH30
         ' fills fields 0 to 70. It returns False for a missing file or a thrown exception, and
         ' True when nothing matches or at least one record was stored. Rows are appended after
         ' those already in JISYFDW2.
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             DJIY0701F04 = False
             If System.IO.File.Exists(gFILE) = False Then
@@ -197,12 +206,14 @@ Partial Public Class FPDCLASSjH30
             '宛名データのサイズを拡張
             If JISYFDW2 Is Nothing Then
                 ReDim JISYFDW2(200, LastLine - 1)
+                wKEEP = -1
                 idx = 0
             Else
                 ' idx is the old row count; the new rows follow it. Example: 10 stored rows and 4
                 ' matches give rows 10 to 13.
                 idx = JISYFDW2.GetLength(1)
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + LastLine)
+                wKEEP = idx
             End If
             '****************************************
             For I As Integer = 0 To vntCsvData.Length - 1
@@ -314,7 +325,12 @@ Partial Public Class FPDCLASSjH30
             End If
             Exit Function
         Catch ex As Exception
-            ' Any rows stored before a failure remain in the grown table.
+            ' A failure puts the table back as it was before the call.
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             DJIY0701F04 = False
         Finally
         End Try
@@ -325,6 +341,7 @@ Partial Public Class FPDCLASSjH30
         ' Same flow as DJIY0701F03, but for keys 09 and 12, filling fields 0 to 23. It returns
         ' False for a missing file or a thrown exception, and True when nothing matches or at
         ' least one record was stored. Rows are appended after those already in JISYFDW2.
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             DJIY0701F05 = False
             If System.IO.File.Exists(gFILE) = False Then
@@ -366,12 +383,14 @@ Partial Public Class FPDCLASSjH30
             '宛名データのサイズを拡張
             If JISYFDW2 Is Nothing Then
                 ReDim JISYFDW2(200, LastLine - 1)
+                wKEEP = -1
                 idx = 0
             Else
                 ' idx is the old row count, and new records start there. Example: 8 stored rows
                 ' and 2 matches give an upper bound of 9, so the records fill rows 8 and 9.
                 idx = JISYFDW2.GetLength(1)
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + LastLine)
+                wKEEP = idx
             End If
             '****************************************
             For I As Integer = 0 To vntCsvData.Length - 1
@@ -430,7 +449,12 @@ Partial Public Class FPDCLASSjH30
             End If
             Exit Function
         Catch ex As Exception
-            ' Any rows stored before a failure remain in the grown table.
+            ' A failure puts the table back as it was before the call.
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             DJIY0701F05 = False
         Finally
         End Try

@@ -7,6 +7,7 @@ Partial Public Class FPDCLASSjH30
     '---------------------------------------------------------------------
     Public Function DJIY0702FZ05(ByVal gFILE As String) As Boolean
 
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             'ファイル存在チェック
             If File.Exists(gFILE) = False Then
@@ -49,12 +50,14 @@ Partial Public Class FPDCLASSjH30
 
             If JISYFDW2 Is Nothing Then
                 ReDim JISYFDW2(200, reccnt - 1)
+                wKEEP = -1
                 intcnt = 0
             Else
                 intcnt = JISYFDW2.GetLength(1)
                 ' New records go after the existing ones; e.g. 5 existing and 3 new gives ReDim
                 ' (200, 7), filling columns 5 to 7.
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + reccnt)
+                wKEEP = intcnt
             End If
 
             For pi1 As Integer = 0 To xyz.Length - 1
@@ -104,8 +107,13 @@ Partial Public Class FPDCLASSjH30
             End If
 
         Catch ex As Exception
-            ' A line too short for an offset ends here; the table keeps its new size and any
-            ' records already written.
+            ' A line too short for an offset ends here, and the table is put back as it was before
+            ' the call.
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             DJIY0702FZ05 = False
         Finally
 

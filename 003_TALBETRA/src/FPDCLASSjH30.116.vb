@@ -235,6 +235,7 @@ Partial Public Class FPDCLASSjH30
     ''' </summary>
     Public Function DJIY07F15(ByVal gFILE As String, ByVal pREC As String) As Boolean
         DJIY07F15 = False
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             '2017-09-08
             If System.IO.File.Exists(gFILE) = False Then
@@ -271,6 +272,7 @@ Partial Public Class FPDCLASSjH30
             End If
             If JISYFDW2 Is Nothing = True Then
                 ReDim JISYFDW2(200, sYOTEI - 1)
+                wKEEP = -1
                 sTARTY = 0
             Else
                 sTARTY = JISYFDW2.GetLength(1)
@@ -278,6 +280,7 @@ Partial Public Class FPDCLASSjH30
                 ' second index. With 5 rows held and 3 new matches, the upper bound becomes 7 and
                 ' the new rows land at 5 to 7.
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + sYOTEI)
+                wKEEP = sTARTY
             End If
             ' Empty lines are skipped, including the one a final CRLF leaves.
             For i As Integer = 0 To CSVbuf.Length - 1
@@ -326,8 +329,13 @@ Partial Public Class FPDCLASSjH30
                 DJIY07F15 = True
             End If
         Catch ex As Exception
-            ' Errors are swallowed and reported as False. By then the table has already been
-            ' grown, and rows filled before the failure stay in it.
+            ' Errors are swallowed and reported as False, and the table is put back as it was
+            ' before the call.
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             DJIY07F15 = False
         Finally
         End Try

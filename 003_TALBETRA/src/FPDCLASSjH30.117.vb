@@ -13,6 +13,7 @@ Partial Public Class FPDCLASSjH30
 
         DJIY0701F01 = False
 
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             If IO.File.Exists(gFILE) = False Then
                 '対象ファイルがない場合
@@ -61,6 +62,7 @@ Partial Public Class FPDCLASSjH30
             '配列にデータを格納
             If Me.JISYFDW2 Is Nothing Then
                 Me.JISYFDW2 = New String(200, wcnt - 1) {}
+                wKEEP = -1
                 wg02 = 0
             Else
                 wg02 = Me.JISYFDW2.GetLength(1)
@@ -68,6 +70,7 @@ Partial Public Class FPDCLASSjH30
                 ' along the second index. Example: with 3 stored records and 2 new ones the upper
                 ' bound becomes 4, wg02 is 3, and the new records go to columns 3 and 4.
                 ReDim Preserve Me.JISYFDW2(200, Me.JISYFDW2.GetLength(1) - 1 + wcnt)
+                wKEEP = wg02
             End If
 
             For i = 0 To wl.Length - 1
@@ -181,8 +184,13 @@ Partial Public Class FPDCLASSjH30
             ' Stays False if no record was stored.
             If wn2 >= 0 Then DJIY0701F01 = True
         Catch ex As Exception
-            ' Any exception returns False, including one from Substring on a short line. Columns
-            ' already added by the ReDim above remain in the table.
+            ' Any exception returns False, including one from Substring on a short line, and the
+            ' table is put back as it was before the call.
+            If wKEEP = -1 Then
+                Me.JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve Me.JISYFDW2(200, wKEEP - 1)
+            End If
             DJIY0701F01 = False
         Finally
 
@@ -200,6 +208,7 @@ Partial Public Class FPDCLASSjH30
 
         DJIY0701F02 = False
 
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             If IO.File.Exists(gFILE) = False Then
                 '対象ファイルがない場合
@@ -245,12 +254,14 @@ Partial Public Class FPDCLASSjH30
             '配列にデータを格納
             If Me.JISYFDW2 Is Nothing Then
                 Me.JISYFDW2 = New String(200, wcnt - 1) {}
+                wKEEP = -1
                 wg02 = 0
             Else
                 wg02 = Me.JISYFDW2.GetLength(1)
                 ' Same append as in DJIY0701F01. Earlier records keep their columns and new ones
                 ' start at wg02.
                 ReDim Preserve Me.JISYFDW2(200, Me.JISYFDW2.GetLength(1) - 1 + wcnt)
+                wKEEP = wg02
             End If
 
             For i = 0 To wl.Length - 1
@@ -355,8 +366,12 @@ Partial Public Class FPDCLASSjH30
             ' Stays False if no record was stored.
             If wn2 >= 0 Then DJIY0701F02 = True
         Catch ex As Exception
-            ' Any exception returns False. Columns already added by the ReDim above remain in the
-            ' table.
+            ' Any exception returns False, and the table is put back as it was before the call.
+            If wKEEP = -1 Then
+                Me.JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve Me.JISYFDW2(200, wKEEP - 1)
+            End If
             DJIY0701F02 = False
         Finally
 

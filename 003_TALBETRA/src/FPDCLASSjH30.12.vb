@@ -7,6 +7,7 @@ Partial Public Class FPDCLASSjH30
 
     Public Function DJIY01001(ByVal gFILE As String) As Boolean
         'FILEﾅｲﾖｳ ｸﾘｺｼ
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             If File.Exists(gFILE) = False Then
                 Return False
@@ -30,6 +31,7 @@ Partial Public Class FPDCLASSjH30
 
             If JISY01W1 Is Nothing Then
                 ReDim JISY01W1(200, wTXTRecord.Length - 1)
+                wKEEP = -1
                 wMax = 0
             Else
                 wMax = 0
@@ -37,6 +39,7 @@ Partial Public Class FPDCLASSjH30
                     wMax += 1
                 Loop
                 ReDim Preserve JISY01W1(200, JISY01W1.GetLength(1) + wTXTRecord.Length - 1)
+                wKEEP = wMax
             End If
 
             'JISY01W1へのセット
@@ -132,6 +135,11 @@ Partial Public Class FPDCLASSjH30
             End If
 
         Catch ex As Exception
+            If wKEEP = -1 Then
+                JISY01W1 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISY01W1(200, wKEEP - 1)
+            End If
             Return False
 
         Finally

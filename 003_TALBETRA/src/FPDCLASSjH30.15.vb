@@ -13,6 +13,7 @@ Partial Public Class FPDCLASSjH30
     Function DJIY04001(ByVal gFILE As String) As Boolean
         Dim bRESULT As Boolean = False
 
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             ' A missing file returns False and leaves JISY05W1 as it was.
             If File.Exists(gFILE) = False Then
@@ -55,6 +56,7 @@ Partial Public Class FPDCLASSjH30
                 ' The first import sizes the table to exactly Pos_Code columns, indexes 0 to
                 ' Pos_Code - 1.
                 ReDim JISY05W1(200, Pos_Code - 1)
+                wKEEP = -1
                 iRECCNT1 = 0
             Else
                 ' GetLength(1) is the number of rows already held, so new rows start at that
@@ -65,6 +67,7 @@ Partial Public Class FPDCLASSjH30
                 ' Example: 3 rows already held and 2 new "01" lines give columns 0 to 4, and the
                 ' new rows land at 3 and 4.
                 ReDim Preserve JISY05W1(200, JISY05W1.GetLength(1) - 1 + Pos_Code)
+                wKEEP = iRECCNT1
             End If
 
             For ii = 0 To mySourceLst.Length - 1
@@ -147,9 +150,8 @@ Partial Public Class FPDCLASSjH30
                     JISY05W1(54, iRECCNT2 + iRECCNT1) = sjisEnc.GetString(bytestrSJIS, 891, 13).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISY05W1(55, iRECCNT2 + iRECCNT1) = sjisEnc.GetString(bytestrSJIS, 904, 13).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     ' The last field ends at byte 930, so every type "01" line needs at least 930
-                    ' bytes. A shorter line throws in GetString and the method returns False. By
-                    ' then the table has already been enlarged and the earlier rows of this file
-                    ' are already written.
+                    ' bytes. A shorter line throws in GetString, the method returns False, and
+                    ' the table is put back as it was before the call.
                     JISY05W1(56, iRECCNT2 + iRECCNT1) = sjisEnc.GetString(bytestrSJIS, 917, 13).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                 End If
             Next
@@ -158,7 +160,12 @@ Partial Public Class FPDCLASSjH30
 
         Catch ex As Exception
             ' Any exception ends in False, whether from reading, a short line or an out-of-range
-            ' offset. Rows written before it stay in the table.
+            ' offset, and the table is put back as it was before the call.
+            If wKEEP = -1 Then
+                JISY05W1 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISY05W1(200, wKEEP - 1)
+            End If
             bRESULT = False
         Finally
         End Try
@@ -172,6 +179,7 @@ Partial Public Class FPDCLASSjH30
     Function DJIY04002(ByVal gFILE As String) As Boolean
         Dim bRESULT As Boolean = False
 
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             If File.Exists(gFILE) = False Then
                 Return (bRESULT)
@@ -206,12 +214,14 @@ Partial Public Class FPDCLASSjH30
 
             If JISY05W2 Is Nothing Then
                 ReDim JISY05W2(200, Pos_Code - 1)
+                wKEEP = -1
                 iRECCNT1 = 0
             Else
                 iRECCNT1 = JISY05W2.GetLength(1)
                 ' Only the last dimension can grow under ReDim Preserve; new rows start at the old
                 ' column count held in iRECCNT1.
                 ReDim Preserve JISY05W2(200, JISY05W2.GetLength(1) - 1 + Pos_Code)
+                wKEEP = iRECCNT1
             End If
 
             For ii = 0 To mySourceLst.Length - 1
@@ -284,13 +294,18 @@ Partial Public Class FPDCLASSjH30
                     JISY05W2(54, iRECCNT2 + iRECCNT1) = sjisEnc.GetString(bytestrSJIS, 891, 13).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISY05W2(55, iRECCNT2 + iRECCNT1) = sjisEnc.GetString(bytestrSJIS, 904, 13).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     ' Every type "02" line must reach byte 930; a shorter one throws and returns
-                    ' False, after the table has already grown.
+                    ' False, and the table is put back as it was before the call.
                     JISY05W2(56, iRECCNT2 + iRECCNT1) = sjisEnc.GetString(bytestrSJIS, 917, 13).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                 End If
             Next
             If iRECCNT2 >= 0 Then bRESULT = True
 
         Catch ex As Exception
+            If wKEEP = -1 Then
+                JISY05W2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISY05W2(200, wKEEP - 1)
+            End If
             bRESULT = False
         Finally
         End Try

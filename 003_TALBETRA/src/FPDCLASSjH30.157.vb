@@ -248,6 +248,7 @@ Partial Public Class FPDCLASSjH30
         ' least one "01" record was stored, or when the file holds none.
         DJIY0702F01 = False
 
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             If (File.Exists(gFILE)) = False Then
                 DJIY0702F01 = False
@@ -298,6 +299,7 @@ Partial Public Class FPDCLASSjH30
 
             If JISYFDW2 Is Nothing Then
                 ReDim JISYFDW2(200, m - 1)
+                wKEEP = -1
                 l = 0
             Else
                 l = JISYFDW2.GetLength(1)
@@ -306,6 +308,7 @@ Partial Public Class FPDCLASSjH30
                 ' is the first column for that file. For example, 5 columns already held plus
                 ' 3 new records fills columns 5 to 7.
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + m)
+                wKEEP = l
             End If
 
             For i As Integer = 0 To ARY1.Length - 1
@@ -427,7 +430,12 @@ Partial Public Class FPDCLASSjH30
 
         Catch ex As Exception
             ' Any exception, including one from a short line, is swallowed and reported only
-            ' as False. Columns already reserved or partly filled stay in JISYFDW2.
+            ' as False, and JISYFDW2 is put back as it was before the call.
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             DJIY0702F01 = False
         Finally
 

@@ -14,6 +14,7 @@ Partial Public Class FPDCLASSjH30
     ''' </summary>
     Public Function DJIY0702F02(gFILE As String) As Boolean
         DJIY0702F02 = False
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             If File.Exists(gFILE) = False Then
                 DJIY0702F02 = False
@@ -54,12 +55,14 @@ Partial Public Class FPDCLASSjH30
             If JISYFDW2 Is Nothing Then
                 ' An upper bound of GYOS - 1 gives exactly GYOS rows.
                 ReDim JISYFDW2(200, GYOS - 1)
+                wKEEP = -1
                 CTAT = 0
             Else
                 ' Appending: CTAT is the first free row. Example: with 5 rows (0 to 4) and GYOS =
                 ' 3, the table grows to (200, 7) and the new lines land in rows 5, 6 and 7.
                 CTAT = JISYFDW2.GetLength(1)
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + GYOS)
+                wKEEP = CTAT
             End If
             For IXI As Integer = 0 To MEIS.Length - 1
                 ' Empty lines are skipped, including the one a final CRLF leaves.
@@ -92,9 +95,8 @@ Partial Public Class FPDCLASSjH30
                     ' fields: slot 8 starts at 100 and slots 9 to 17 at 110 to 214. Slot 18 is
                     ' again 10 wide at 227. Unlike DJIY0702F03, slots 19 to 35 are all 13 wide.
                     ' The last field therefore ends at character 458, and every matching line must
-                    ' be at least that long. A shorter line throws midway, after the table has
-                    ' already grown. The function then returns False, leaving this call's earlier
-                    ' rows filled, the current row partly filled and its later rows Nothing.
+                    ' be at least that long. A shorter line throws midway, the function returns
+                    ' False, and the table is put back as it was before the call.
                     JISYFDW2(8, NYOR + CTAT) = W_BUFF.Substring(100, 10).TrimEnd()
                     JISYFDW2(9, NYOR + CTAT) = W_BUFF.Substring(110, 13).TrimEnd()
                     JISYFDW2(10, NYOR + CTAT) = W_BUFF.Substring(123, 13).TrimEnd()
@@ -131,6 +133,11 @@ Partial Public Class FPDCLASSjH30
                 DJIY0702F02 = True
             End If
         Catch ex As Exception
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             DJIY0702F02 = False
         Finally
         End Try
@@ -141,6 +148,7 @@ Partial Public Class FPDCLASSjH30
     ''' </summary>
     Public Function DJIY0702F03(gFILE As String) As Boolean
         DJIY0702F03 = False
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             If File.Exists(gFILE) = False Then
                 DJIY0702F03 = False
@@ -173,10 +181,12 @@ Partial Public Class FPDCLASSjH30
             End If
             If JISYFDW2 Is Nothing Then
                 ReDim JISYFDW2(200, GYOS - 1)
+                wKEEP = -1
                 CTAT = 0
             Else
                 CTAT = JISYFDW2.GetLength(1)
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + GYOS)
+                wKEEP = CTAT
             End If
             For IXI As Integer = 0 To MEIS.Length - 1
                 If MEIS(IXI) = "" Then
@@ -200,7 +210,7 @@ Partial Public Class FPDCLASSjH30
                     ' Here the 10-character field recurs every 127 characters (10 + 9 × 13). Slots
                     ' 8, 18, 28, 38, 48, 58 and 68 start at 100, 227, 354, 481, 608, 735 and 862.
                     ' Slot 77 ends at 989, the minimum length of a matching line. A shorter line
-                    ' throws after the table has grown.
+                    ' throws, and the table is put back as it was before the call.
                     JISYFDW2(8, NYOR + CTAT) = W_BUFF.Substring(100, 10).TrimEnd()
                     JISYFDW2(9, NYOR + CTAT) = W_BUFF.Substring(110, 13).TrimEnd()
                     JISYFDW2(10, NYOR + CTAT) = W_BUFF.Substring(123, 13).TrimEnd()
@@ -279,6 +289,11 @@ Partial Public Class FPDCLASSjH30
                 DJIY0702F03 = True
             End If
         Catch ex As Exception
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             DJIY0702F03 = False
         Finally
         End Try
@@ -291,6 +306,7 @@ Partial Public Class FPDCLASSjH30
     ''' </summary>
     Public Function DJIY0702F04(gFILE As String) As Boolean
         DJIY0702F04 = False
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             If File.Exists(gFILE) = False Then
                 DJIY0702F04 = False
@@ -323,10 +339,12 @@ Partial Public Class FPDCLASSjH30
             End If
             If JISYFDW2 Is Nothing Then
                 ReDim JISYFDW2(200, GYOS - 1)
+                wKEEP = -1
                 CTAT = 0
             Else
                 CTAT = JISYFDW2.GetLength(1)
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + GYOS)
+                wKEEP = CTAT
             End If
             For IXI As Integer = 0 To MEIS.Length - 1
                 If MEIS(IXI) = "" Then
@@ -351,7 +369,7 @@ Partial Public Class FPDCLASSjH30
                     ' Here the group is 10 + 8 × 13 = 114 characters. The 10-character slots 8,
                     ' 17, 26, 35, 44, 53 and 62 start at 100, 214, 328, 442, 556, 670 and 784.
                     ' Slot 70 ends at 898, the minimum length of a matching line. A shorter line
-                    ' throws after the table has grown.
+                    ' throws, and the table is put back as it was before the call.
                     JISYFDW2(8, NYOR + CTAT) = W_BUFF.Substring(100, 10).TrimEnd()
                     JISYFDW2(9, NYOR + CTAT) = W_BUFF.Substring(110, 13).TrimEnd()
                     JISYFDW2(10, NYOR + CTAT) = W_BUFF.Substring(123, 13).TrimEnd()
@@ -422,6 +440,11 @@ Partial Public Class FPDCLASSjH30
                 DJIY0702F04 = True
             End If
         Catch ex As Exception
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             DJIY0702F04 = False
         Finally
         End Try

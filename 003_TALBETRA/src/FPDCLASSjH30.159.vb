@@ -12,6 +12,7 @@ Partial Public Class FPDCLASSjH30
         Dim tJI() As String = Nothing
         Dim iRECCNT As Integer
         Dim strREC As String = ""
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
 
             If System.IO.File.Exists(gFILE) = False Then
@@ -54,12 +55,14 @@ Partial Public Class FPDCLASSjH30
             If JISYFDW2 Is Nothing Then
                 ' First read: 201 field rows and kks1 columns, for example (200, 2) for 3 records.
                 ReDim JISYFDW2(200, kks1 - 1)
+                wKEEP = -1
                 cnt = 0
             Else
                 ' New records go after the existing columns. For example, with 5 columns and kks1
                 ' = 3, the bound grows to 7 and the new records fill columns 5 to 7.
                 cnt = JISYFDW2.GetLength(1)
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + kks1)
+                wKEEP = cnt
             End If
 
             For i2 = 0 To tJI.Length - 1
@@ -128,6 +131,11 @@ Partial Public Class FPDCLASSjH30
 
 
         Catch ex As Exception
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             JSLKO = False
         Finally
 
@@ -143,6 +151,7 @@ Partial Public Class FPDCLASSjH30
         Dim tJI() As String = Nothing
         Dim iRECCNT As Integer
         Dim strREC As String = ""
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
 
             If System.IO.File.Exists(gFILE) = False Then
@@ -182,11 +191,13 @@ Partial Public Class FPDCLASSjH30
             If JISYFDW2 Is Nothing Then
                 ' First read: 201 field rows and kks1 columns.
                 ReDim JISYFDW2(200, kks1 - 1)
+                wKEEP = -1
                 cnt = 0
             Else
                 ' Existing columns are kept. The new records start at column cnt.
                 cnt = JISYFDW2.GetLength(1)
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + kks1)
+                wKEEP = cnt
             End If
 
             For i2 = 0 To tJI.Length - 1
@@ -298,6 +309,11 @@ Partial Public Class FPDCLASSjH30
             End If
 
         Catch ex As Exception
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             JSLKO = False
         Finally
 

@@ -8,6 +8,7 @@ Partial Public Class FPDCLASSjH30
         ' record or at least one was loaded.
         DJIY04003 = False
 
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             If System.IO.File.Exists(gFILE) = False Then
                 Exit Function
@@ -48,6 +49,7 @@ Partial Public Class FPDCLASSjH30
             If JISY05W3 Is Nothing = True Then
                 ' An upper bound of vcnt - 1 gives exactly vcnt record columns.
                 ReDim JISY05W3(200, vcnt - 1)
+                wKEEP = -1
                 rInpCnt = 0
             Else
                 ' The existing column count is the offset for new rows, so records from earlier
@@ -58,6 +60,7 @@ Partial Public Class FPDCLASSjH30
                 ' loaded and vcnt = 3, the new upper bound is 5 - 1 + 3 = 7, giving 8 columns, and
                 ' the new records go to columns 5, 6 and 7.
                 ReDim Preserve JISY05W3(200, JISY05W3.GetLength(1) - 1 + vcnt)
+                wKEEP = rInpCnt
             End If
             For i As Integer = 0 To arre.Length - 1 Step 1
                 ' Empty lines are skipped, including the one a final CRLF leaves.
@@ -139,8 +142,8 @@ Partial Public Class FPDCLASSjH30
                     JISY05W3(54, rCnt + rInpCnt) = Encode.GetString(sjisByte, 891, 13).TrimEnd("").Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")
                     JISY05W3(55, rCnt + rInpCnt) = Encode.GetString(sjisByte, 904, 13).TrimEnd("").Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")
                     ' The line must hold at least 930 bytes (917 + 13). A shorter line throws in
-                    ' GetString and the catch returns False, but the table keeps its new size and
-                    ' any rows already written in this call.
+                    ' GetString, the catch returns False, and the table is put back as it was
+                    ' before the call.
                     JISY05W3(56, rCnt + rInpCnt) = Encode.GetString(sjisByte, 917, 13).TrimEnd("").Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")
 
                 End If
@@ -149,6 +152,11 @@ Partial Public Class FPDCLASSjH30
                 DJIY04003 = True
             End If
         Catch ex As Exception
+            If wKEEP = -1 Then
+                JISY05W3 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISY05W3(200, wKEEP - 1)
+            End If
             DJIY04003 = False
         Finally
         End Try
@@ -160,6 +168,7 @@ Partial Public Class FPDCLASSjH30
         ' record or at least one was loaded.
         DJIY04004 = False
 
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             If System.IO.File.Exists(gFILE) = False Then
                 Exit Function
@@ -195,12 +204,14 @@ Partial Public Class FPDCLASSjH30
             If JISY05W4 Is Nothing = True Then
                 ' An upper bound of vcnt - 1 gives exactly vcnt record columns.
                 ReDim JISY05W4(200, vcnt - 1)
+                wKEEP = -1
                 rInpCnt = 0
             Else
                 ' The existing column count is the offset for new rows, so earlier records are
                 ' kept.
                 rInpCnt = JISY05W4.GetLength(1)
                 ReDim Preserve JISY05W4(200, JISY05W4.GetLength(1) - 1 + vcnt)
+                wKEEP = rInpCnt
             End If
             For i As Integer = 0 To arre.Length - 1 Step 1
                 ' Empty lines are skipped, including the one a final CRLF leaves.
@@ -294,6 +305,11 @@ Partial Public Class FPDCLASSjH30
             End If
 
         Catch ex As Exception
+            If wKEEP = -1 Then
+                JISY05W4 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISY05W4(200, wKEEP - 1)
+            End If
             DJIY04004 = False
         Finally
         End Try

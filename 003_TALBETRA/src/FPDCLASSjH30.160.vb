@@ -14,6 +14,7 @@ Partial Public Class FPDCLASSjH30
 
         ' Returns False when the file is missing or reading fails. Returns True when no matching
         ' record exists or at least one row was stored.
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
 
             'ファイルの存在チェック
@@ -74,6 +75,7 @@ Partial Public Class FPDCLASSjH30
                 ' A first call sizes the table to 201 fields by icnt rows. icnt is at least 1
                 ' here, so the upper bound is never -1. Example: icnt = 3 gives rows 0 to 2.
                 ReDim JISYFDW2(200, icnt - 1)
+                wKEEP = -1
                 RecStep = 0
             Else
                 'フィールド数（列)を取得
@@ -84,6 +86,7 @@ Partial Public Class FPDCLASSjH30
                 ' GetLength(1) counts rows, not fields. Example: 5 rows held and icnt = 3 gives
                 ' upper bound 5 - 1 + 3 = 7, and the new rows land at 5, 6 and 7.
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + icnt)
+                wKEEP = RecStep
             End If
 
 
@@ -196,7 +199,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW2(75, CurRec + RecStep) = buffRec.Substring(950, 13).TrimEnd(Nothing)     'ＥＮＧ４　Ｎ２　（最大値）
                     JISYFDW2(76, CurRec + RecStep) = buffRec.Substring(963, 13).TrimEnd(Nothing)     'ＥＮＧ４　Ｎ２　（最小値）
                     ' A matching line must reach at least 976 + 13 = 989 characters. A shorter one
-                    ' throws, the Catch returns False, and rows already written stay in the table.
+                    ' throws, the Catch returns False, and the table is put back as it was.
                     JISYFDW2(77, CurRec + RecStep) = buffRec.Substring(976, 13).TrimEnd(Nothing)     'ＥＮＧ４　Ｎ３　（最大値）
 
                 End If
@@ -210,8 +213,13 @@ Partial Public Class FPDCLASSjH30
 
             Exit Try
         Catch ex As Exception
-            ' Errors are not rethrown. A failure after the resize leaves the grown table, with the
-            ' rows not yet written holding Nothing.
+            ' Errors are not rethrown. A failure after the resize puts the table back as it was
+            ' before the call.
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             ret = False
         Finally
         End Try
@@ -228,6 +236,7 @@ Partial Public Class FPDCLASSjH30
         'ファイルの取り込み
         Dim ret As Boolean = False
 
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
 
             'ファイルの存在チェック
@@ -283,6 +292,7 @@ Partial Public Class FPDCLASSjH30
             If JISYFDW2 Is Nothing Then
                 ' The first call sizes the table to 201 fields by icnt rows, with icnt at least 1.
                 ReDim JISYFDW2(200, icnt - 1)
+                wKEEP = -1
                 RecStep = 0
             Else
                 'フィールド数（列)を取得
@@ -291,6 +301,7 @@ Partial Public Class FPDCLASSjH30
                 ' ReDim Preserve may only grow the last dimension, so the first bound stays 200
                 ' and RecStep, the old row count, is where the new rows start.
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + icnt)
+                wKEEP = RecStep
             End If
 
 
@@ -340,7 +351,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW2(23, CurRec + RecStep) = buffRec.Substring(292, 13).TrimEnd(Nothing)     'ＰＴＴ　デ－タ（ＥＮＧ２　Ｐ３)
                     JISYFDW2(24, CurRec + RecStep) = buffRec.Substring(305, 13).TrimEnd(Nothing)     'ＰＴＴ　デ－タ（ＥＮＧ２　Ｐ２)
                     ' A matching line must reach at least 318 + 13 = 331 characters, or the Catch
-                    ' returns False with earlier rows kept.
+                    ' returns False and puts the table back as it was before the call.
                     JISYFDW2(25, CurRec + RecStep) = buffRec.Substring(318, 13).TrimEnd(Nothing)     'ＰＴＴ　デ－タ（ＥＮＧ３　Ｎ１)
 
                 End If
@@ -353,7 +364,12 @@ Partial Public Class FPDCLASSjH30
 
             Exit Try
         Catch ex As Exception
-            ' Errors are not rethrown, and a failure after the resize leaves the grown table.
+            ' Errors are not rethrown, and a failure after the resize puts the table back as it was.
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             ret = False
         Finally
         End Try
@@ -369,6 +385,7 @@ Partial Public Class FPDCLASSjH30
         'ファイルの取り込み
         Dim ret As Boolean = False
 
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
 
             'ファイルの存在チェック
@@ -425,6 +442,7 @@ Partial Public Class FPDCLASSjH30
             If JISYFDW2 Is Nothing Then
                 ' The first call sizes the table to 201 fields by icnt rows, with icnt at least 1.
                 ReDim JISYFDW2(200, icnt - 1)
+                wKEEP = -1
                 RecStep = 0
             Else
                 'フィールド数（列)を取得
@@ -433,6 +451,7 @@ Partial Public Class FPDCLASSjH30
                 ' ReDim Preserve may only grow the last dimension, so the first bound stays 200
                 ' and RecStep, the old row count, is where the new rows start.
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + icnt)
+                wKEEP = RecStep
             End If
 
 
@@ -529,7 +548,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW2(68, CurRec + RecStep) = buffRec.Substring(859, 13).TrimEnd(Nothing)     'ＥＮＧ３　Ｎ１　（最小値）
                     JISYFDW2(69, CurRec + RecStep) = buffRec.Substring(872, 13).TrimEnd(Nothing)     'ＥＮＧ３　Ｎ２　（最大値）
                     ' A matching line must reach at least 885 + 13 = 898 characters, or the Catch
-                    ' returns False with earlier rows kept.
+                    ' returns False and puts the table back as it was before the call.
                     JISYFDW2(70, CurRec + RecStep) = buffRec.Substring(885, 13).TrimEnd(Nothing)     'ＥＮＧ３　Ｎ２　（最小値）
 
                 End If
@@ -542,7 +561,12 @@ Partial Public Class FPDCLASSjH30
 
             Exit Try
         Catch ex As Exception
-            ' Errors are not rethrown, and a failure after the resize leaves the grown table.
+            ' Errors are not rethrown, and a failure after the resize puts the table back as it was.
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             ret = False
         Finally
         End Try

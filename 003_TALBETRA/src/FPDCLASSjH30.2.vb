@@ -12,6 +12,7 @@ Partial Public Class FPDCLASSjH30
         Dim Ｌ件数 As Integer
 
         DJIALL13 = False
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             If System.IO.File.Exists(gFILE) = False Then
                 DJIALL13 = False
@@ -31,6 +32,7 @@ Partial Public Class FPDCLASSjH30
                 ' CRLF, so that Split yields a trailing empty element. Without it the last line
                 ' has no column, the write throws, and the method returns False.
                 ReDim JISYFDW2(200, dataAll.Length - 2)
+                wKEEP = -1
                 開始位置 = 0
 
             Else
@@ -38,6 +40,7 @@ Partial Public Class FPDCLASSjH30
                 ' This appends as many columns as a first load would create, starting at the old
                 ' column count held in 開始位置.
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + dataAll.Length - 1)
+                wKEEP = 開始位置
             End If
             For 件数 = 0 To dataAll.Length - 1
                 ' Empty lines are skipped, including the one a final CRLF leaves.
@@ -53,7 +56,7 @@ Partial Public Class FPDCLASSjH30
                 Next
 
                 ' Each line must be at least 984 characters (971 + 13). A shorter line throws and
-                ' the method returns False, with the earlier lines kept.
+                ' the method returns False, and the table is put back as it was before the call.
                 JISYFDW2(0, Ｌ件数 + 開始位置) = dataLine.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
 
                 JISYFDW2(1, Ｌ件数 + 開始位置) = dataLine.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
@@ -174,6 +177,11 @@ Partial Public Class FPDCLASSjH30
             End If
 
         Catch ex As Exception
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             DJIALL13 = False
         Finally
 
@@ -195,6 +203,7 @@ Partial Public Class FPDCLASSjH30
         Dim 加算数 As Integer
 
         DJIK04040B = False
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             If System.IO.File.Exists(gFILE) = False Then
                 DJIK04040B = False
@@ -226,6 +235,7 @@ Partial Public Class FPDCLASSjH30
                 ' Dimension 0 holds up to 201 fields per record and dimension 1 holds one column
                 ' per record.
                 ReDim JISK04BW1(200, 加算数 - 1)
+                wKEEP = -1
                 開始位置 = 0
 
             Else
@@ -233,6 +243,7 @@ Partial Public Class FPDCLASSjH30
                 ' Each call appends after the records already loaded, so several files can be
                 ' combined. 開始位置 is the first new column.
                 ReDim Preserve JISK04BW1(200, JISK04BW1.GetLength(1) - 1 + 加算数)
+                wKEEP = 開始位置
             End If
             For 件数 = 0 To dataAll.Length - 1
                 If dataAll(件数) = "" Then Continue For
@@ -248,7 +259,7 @@ Partial Public Class FPDCLASSjH30
                 Next
 
                 ' Each line must be at least 256 bytes long. A shorter line makes GetString throw
-                ' and the method returns False, with the lines before it already stored. Commas,
+                ' and the method returns False, and the table is put back as it was. Commas,
                 ' quotes and semicolons are stripped from every field, so none of them reaches the
                 ' SQL text built from these values.
                 JISK04BW1(0, Ｌ件数 + 開始位置) = SjisEnc.GetString(bytBuffer, 0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") ''都道府県コード
@@ -295,6 +306,11 @@ Partial Public Class FPDCLASSjH30
             End If
 
         Catch ex As Exception
+            If wKEEP = -1 Then
+                JISK04BW1 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISK04BW1(200, wKEEP - 1)
+            End If
             DJIK04040B = False
         Finally
 

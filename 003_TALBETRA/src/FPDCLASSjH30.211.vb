@@ -19,6 +19,7 @@ Partial Public Class FPDCLASSjH30
     ''' </summary>
     Function DJIY0801F01(ByVal gFILE As String) As Boolean
         Dim ret As Boolean = False
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             If File.Exists(gFILE) = False Then
                 ret = False
@@ -58,6 +59,7 @@ Partial Public Class FPDCLASSjH30
             End If
             If JISYFDW2 Is Nothing Then
                 ReDim JISYFDW2(200, CNT - 1)
+                wKEEP = -1
                 ss1ROW = 0
             Else
                 ' ReDim Preserve can only resize the last dimension, so records run along the
@@ -66,6 +68,7 @@ Partial Public Class FPDCLASSjH30
                 ' (200, 7), so the new records land in columns 5, 6 and 7.
                 ss1ROW = JISYFDW2.GetLength(1)
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + CNT)
+                wKEEP = ss1ROW
             End If
             For II As Integer = 0 To outDataBF.Length - 1
                 If outDataBF(II) = "" Then
@@ -77,7 +80,7 @@ Partial Public Class FPDCLASSjH30
                 ' Offsets count characters of the text decoded from code page 932 (Shift-JIS), not
                 ' bytes, so a double-byte character takes one position here. A matching line
                 ' shorter than 1002 characters makes Substring throw. The Catch then returns
-                ' False, and the columns already appended stay in the table.
+                ' False and puts the table back as it was before the call.
                 Dim code As String = pLine.Substring(7, 2)
                 If code = "01" Then
                     ROW = ROW + 1
@@ -179,6 +182,11 @@ Partial Public Class FPDCLASSjH30
             ' True once at least one line has been written into the table.
             If ROW >= 0 Then ret = True
         Catch ex As Exception
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             ret = False
         Finally
         End Try
@@ -193,6 +201,7 @@ Partial Public Class FPDCLASSjH30
     ''' </summary>
     Function DJIY0801F02(ByVal gFILE As String) As Boolean
         Dim ret As Boolean = False
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             If File.Exists(gFILE) = False Then
                 ret = False
@@ -230,10 +239,12 @@ Partial Public Class FPDCLASSjH30
                 ' A first call creates exactly CNT columns. A later call keeps the existing
                 ' columns and appends CNT more after them, starting at ss1ROW.
                 ReDim JISYFDW2(200, CNT - 1)
+                wKEEP = -1
                 ss1ROW = 0
             Else
                 ss1ROW = JISYFDW2.GetLength(1)
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + CNT)
+                wKEEP = ss1ROW
             End If
             For II As Integer = 0 To outDataBF.Length - 1
                 If outDataBF(II) = "" Then
@@ -263,7 +274,7 @@ Partial Public Class FPDCLASSjH30
                     ' ends at 575 + 13 = 588.
                     JISYFDW2(8, ROW + ss1ROW) = pLine.Substring(100, 10).TrimEnd                    '	カレントフィールド	データ元ファイルの行
                     ' A matching line shorter than 588 characters throws. The function then
-                    ' returns False, and the columns already appended stay in the table.
+                    ' returns False, and the table is put back as it was before the call.
                     JISYFDW2(9, ROW + ss1ROW) = pLine.Substring(110, 13).TrimEnd                    '	診療行為名称コード	データ元ファイルの行
                     JISYFDW2(10, ROW + ss1ROW) = pLine.Substring(123, 13).TrimEnd                    '	診療行為名称コード	データ元ファイルの行
                     JISYFDW2(11, ROW + ss1ROW) = pLine.Substring(136, 13).TrimEnd                    '	診療行為名称コード	データ元ファイルの行
@@ -306,6 +317,11 @@ Partial Public Class FPDCLASSjH30
             If ROW >= 0 Then ret = True
         Catch ex As Exception
             ' Any exception, including a read failure, ends here with False.
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             ret = False
         Finally
         End Try

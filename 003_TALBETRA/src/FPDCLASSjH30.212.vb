@@ -14,6 +14,7 @@ Partial Public Class FPDCLASSjH30
         ' there are no such records or at least one row was read.
         DJIY0801F03 = False
 
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             ''対象ファイルがない場合
             If System.IO.File.Exists(gFILE) = False Then
@@ -64,6 +65,7 @@ Partial Public Class FPDCLASSjH30
             ''配列の確保
             If JISYFDW2 Is Nothing Then
                 ReDim JISYFDW2(200, rCNT - 1)
+                wKEEP = -1
                 f_org = 0
             Else
                 f_org = JISYFDW2.GetLength(1)
@@ -71,6 +73,7 @@ Partial Public Class FPDCLASSjH30
                 ' index and fields along the first. With 5 rows already held and rCNT = 3, f_org
                 ' becomes 5, the upper bound becomes 5 - 1 + 3 = 7, and the new rows are 5 to 7.
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + rCNT)
+                wKEEP = f_org
             End If
 
             For r = 0 To F.Length - 1 Step 1
@@ -189,7 +192,12 @@ Partial Public Class FPDCLASSjH30
 
         Catch ex As System.Exception
             ' Any failure ends up here, including a matching record shorter than its last field.
-            ' The array stays enlarged, and rows written before the failure are kept.
+            ' The array is put back as it was before the call.
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             DJIY0801F03 = False
         Finally
 
@@ -202,6 +210,7 @@ Partial Public Class FPDCLASSjH30
         ' field layout.
         DJIY0801F04 = False
 
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             ''対象ファイルがない場合
             If System.IO.File.Exists(gFILE) = False Then
@@ -243,12 +252,14 @@ Partial Public Class FPDCLASSjH30
             ''配列の確保
             If JISYFDW2 Is Nothing Then
                 ReDim JISYFDW2(200, rCNT - 1)
+                wKEEP = -1
                 f_org = 0
             Else
                 ' Existing rows are kept and new rows start at f_org, so rows from an earlier call
                 ' come first.
                 f_org = JISYFDW2.GetLength(1)
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + rCNT)
+                wKEEP = f_org
             End If
 
             For r = 0 To F.Length - 1 Step 1
@@ -350,6 +361,11 @@ Partial Public Class FPDCLASSjH30
             End If
 
         Catch ex As System.Exception
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             DJIY0801F04 = False
         Finally
 
@@ -363,6 +379,7 @@ Partial Public Class FPDCLASSjH30
         ' layout.
         DJIY0801F05 = False
 
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             ''対象ファイルがない場合
             If System.IO.File.Exists(gFILE) = False Then
@@ -403,10 +420,12 @@ Partial Public Class FPDCLASSjH30
             ''配列の確保
             If JISYFDW2 Is Nothing Then
                 ReDim JISYFDW2(200, rCNT - 1)
+                wKEEP = -1
                 f_org = 0
             Else
                 f_org = JISYFDW2.GetLength(1)
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + rCNT)
+                wKEEP = f_org
             End If
 
             For r = 0 To F.Length - 1 Step 1
@@ -470,6 +489,11 @@ Partial Public Class FPDCLASSjH30
             End If
 
         Catch ex As System.Exception
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             DJIY0801F05 = False
         Finally
 

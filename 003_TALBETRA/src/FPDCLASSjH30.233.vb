@@ -255,6 +255,7 @@ Partial Public Class FPDCLASSjH30
     ''' </summary>
     Public Function DJIY0802F01(ByVal gFILE As String) As Boolean
         DJIY0802F01 = False
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             '国民健康保険団体連合会提供データを[JISYFDW2]へ取込み
             '引数：ファイル名称
@@ -297,6 +298,7 @@ Partial Public Class FPDCLASSjH30
             If JISYFDW2 Is Nothing Then
                 ' 201 fields per row, indexes 0 to 200.
                 ReDim JISYFDW2(200, iY - 1)
+                wKEEP = -1
                 iCnt = 0
             Else
                 ' Existing rows are kept and new ones start at column iCnt.
@@ -305,6 +307,7 @@ Partial Public Class FPDCLASSjH30
                 ' the first dimension and rows along the second. Example: 5 rows held and 3 new
                 ' certified lines give JISYFDW2(200, 7), with the new rows at columns 5 to 7.
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + iY)
+                wKEEP = iCnt
             End If
 
             For i = LBound(sQ) To UBound(sQ)
@@ -333,8 +336,8 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW2(5, iIns + iCnt) = sR.Substring(15, 1).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(6, iIns + iCnt) = sR.Substring(16, 84).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     ' Each certified line must be at least 1002 characters (989 + 13). A shorter
-                    ' line throws, the load returns False, and JISYFDW2 keeps its grown size with
-                    ' the earlier rows filled.
+                    ' line throws, the load returns False, and JISYFDW2 is put back as it was
+                    ' before the call.
                     JISYFDW2(78, iIns + iCnt) = sR.Substring(100, 13).TrimEnd '連合会名
                     ' From position 113 the line repeats seven groups of one 10-character field
                     ' and nine 13-character fields, 127 characters per group, so group k starts at
@@ -419,6 +422,11 @@ Partial Public Class FPDCLASSjH30
 
         Catch ex As Exception
             '取込み失敗
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             DJIY0802F01 = False
         Finally
         End Try

@@ -7,6 +7,7 @@ Partial Public Class FPDCLASSjH30
     ''' </summary>
     Public Function DJIY0802F02(ByVal gFILE As String) As Boolean
         Dim ans As Boolean = False
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             If System.IO.File.Exists(gFILE) = False Then
                 ans = False
@@ -47,12 +48,14 @@ Partial Public Class FPDCLASSjH30
             End If
             If JISYFDW2 Is Nothing Then
                 ReDim JISYFDW2(200, LL - 1)
+                wKEEP = -1
                 i310 = 0
             Else
                 ' i310 is the first free row. Example: 5 existing rows and LL = 3 give ReDim
                 ' Preserve to (200, 7), and the new records go to rows 5, 6 and 7.
                 i310 = JISYFDW2.GetLength(1)
                 ReDim Preserve JISYFDW2(200, (JISYFDW2.GetLength(1) - 1) + LL)
+                wKEEP = i310
             End If
 
             ' Empty lines are skipped, as in the counting pass.
@@ -86,7 +89,7 @@ Partial Public Class FPDCLASSjH30
                         JISYFDW2(8, LCOUNT + i310) = LINEX.Substring(100, 13).TrimEnd   '公費等の県コード 2+3
                         ' Detail fields are consecutive 13-character slots starting at 100. A
                         ' matching line therefore needs at least 191 + 13 = 204 characters, and a
-                        ' shorter one throws after the table has already been enlarged.
+                        ' shorter one throws, and the table is put back as it was before the call.
                         JISYFDW2(9, LCOUNT + i310) = LINEX.Substring(113, 13).TrimEnd   '公費負担者番号
                         JISYFDW2(10, LCOUNT + i310) = LINEX.Substring(126, 13).TrimEnd  '公費負担医療の受給者番号
                         JISYFDW2(11, LCOUNT + i310) = LINEX.Substring(139, 13).TrimEnd  '公費給付率
@@ -103,8 +106,13 @@ Partial Public Class FPDCLASSjH30
                 ans = True
             End If
         Catch ex As Exception
-            ' Any exception ends in False, whether from a short line or a failed read. Rows
-            ' written before it stay in the table.
+            ' Any exception ends in False, whether from a short line or a failed read, and the
+            ' table is put back as it was before the call.
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             ans = False
         Finally
 
@@ -117,6 +125,7 @@ Partial Public Class FPDCLASSjH30
     ''' </summary>
     Public Function DJIY0802F03(ByVal gFILE As String) As Boolean
         Dim ans As Boolean = False
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             If System.IO.File.Exists(gFILE) = False Then
                 ans = False
@@ -152,12 +161,14 @@ Partial Public Class FPDCLASSjH30
             End If
             If JISYFDW2 Is Nothing Then
                 ReDim JISYFDW2(200, LL - 1)
+                wKEEP = -1
                 i310 = 0
             Else
                 ' New rows start after the existing ones. Example: 4 rows already loaded and LL =
                 ' 2 give rows 4 and 5.
                 i310 = JISYFDW2.GetLength(1)
                 ReDim Preserve JISYFDW2(200, (JISYFDW2.GetLength(1) - 1) + LL)
+                wKEEP = i310
             End If
 
             ' Empty lines are skipped, as in the counting pass.
@@ -259,8 +270,7 @@ Partial Public Class FPDCLASSjH30
                         JISYFDW2(75, LCOUNT + i310) = LINEX.Substring(950, 13).TrimEnd  '保険種別23
                         JISYFDW2(76, LCOUNT + i310) = LINEX.Substring(963, 13).TrimEnd  '保険23本人職員数
                         ' The line must hold at least 976 + 13 = 989 characters. Anything shorter
-                        ' throws, and the method returns False with rows already added left in the
-                        ' table.
+                        ' throws, and the method returns False and puts the table back as it was.
                         JISYFDW2(77, LCOUNT + i310) = LINEX.Substring(976, 13).TrimEnd  '保険23被扶養者・本人以外
 
                 End Select
@@ -271,6 +281,11 @@ Partial Public Class FPDCLASSjH30
                 ans = True
             End If
         Catch ex As Exception
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             ans = False
         Finally
 
@@ -284,6 +299,7 @@ Partial Public Class FPDCLASSjH30
     ''' </summary>
     Public Function DJIY0802F04(ByVal gFILE As String) As Boolean
         Dim ans As Boolean = False
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             If System.IO.File.Exists(gFILE) = False Then
                 ans = False
@@ -319,11 +335,13 @@ Partial Public Class FPDCLASSjH30
             End If
             If JISYFDW2 Is Nothing Then
                 ReDim JISYFDW2(200, LL - 1)
+                wKEEP = -1
                 i310 = 0
             Else
                 ' New rows start at the current row count, so earlier loads are kept.
                 i310 = JISYFDW2.GetLength(1)
                 ReDim Preserve JISYFDW2(200, (JISYFDW2.GetLength(1) - 1) + LL)
+                wKEEP = i310
             End If
 
             ' Empty lines are skipped, as in the counting pass.
@@ -416,7 +434,7 @@ Partial Public Class FPDCLASSjH30
                         JISYFDW2(68, LCOUNT + i310) = LINEX.Substring(859, 13).TrimEnd  '保険20被扶養者・本人以外
                         JISYFDW2(69, LCOUNT + i310) = LINEX.Substring(872, 13).TrimEnd  '保険種別21
                         ' The line must hold at least 885 + 13 = 898 characters, or the method
-                        ' returns False after the table has grown.
+                        ' returns False and puts the table back as it was before the call.
                         JISYFDW2(70, LCOUNT + i310) = LINEX.Substring(885, 13).TrimEnd  '保険21本人職員数
 
                 End Select
@@ -426,7 +444,12 @@ Partial Public Class FPDCLASSjH30
                 ans = True
             End If
         Catch ex As Exception
-            ' Any exception ends in False. Rows written before it stay in the table.
+            ' Any exception ends in False, and the table is put back as it was before the call.
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             ans = False
         Finally
 

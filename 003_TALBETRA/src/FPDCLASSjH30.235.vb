@@ -10,6 +10,7 @@ Partial Public Class FPDCLASSjH30
     ''' </summary>
     Function DJIY0802F05(gFILE As String) As Boolean
         DJIY0802F05 = False
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             If File.Exists(gFILE) = False Then Return False
             Dim tbuff() As String = Nothing
@@ -38,12 +39,14 @@ Partial Public Class FPDCLASSjH30
             If z = 0 Then Return True
             If JISYFDW2 Is Nothing Then
                 ReDim JISYFDW2(200, z - 1)
+                wKEEP = -1
                 J = 0
             Else
                 ' New rows start after the existing ones. Example: with 5 rows held and 3 matches,
                 ' the table becomes (200, 7) and rows 5 to 7 are filled.
                 J = JISYFDW2.GetLength(1)
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + z)
+                wKEEP = J
             End If
             For n As Integer = 0 To tbuff.Length - 1
                 ' Empty lines are skipped, including the one a final CRLF leaves.
@@ -69,7 +72,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW2(6, x + J) = w.Substring(16, 84).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")     '取引要素
                     ' Column 7 stays "". Seven 13-character amounts take offsets 100 to 190, so a
                     ' line needs at least 191 characters. A shorter line throws, the catch returns
-                    ' False, and rows already added stay in the table.
+                    ' False, and the table is put back as it was before the call.
                     JISYFDW2(8, x + J) = w.Substring(100, 13).TrimEnd '期首残高額
                     JISYFDW2(9, x + J) = w.Substring(113, 13).TrimEnd    ' 期中増加額
                     JISYFDW2(10, x + J) = w.Substring(126, 13).TrimEnd    ' 期中減少額
@@ -84,6 +87,11 @@ Partial Public Class FPDCLASSjH30
             If x >= 0 Then Return True  'データが有ればTrue
 
         Catch ex As Exception
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             Return False
         Finally
 
@@ -97,6 +105,7 @@ Partial Public Class FPDCLASSjH30
     ''' </summary>
     Function DJIY0802FZ01(gFILE As String) As Boolean
         DJIY0802FZ01 = False
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             If File.Exists(gFILE) = False Then Return False
             Dim tbuff() As String = Nothing
@@ -118,10 +127,12 @@ Partial Public Class FPDCLASSjH30
             If z = 0 Then Return True
             If JISYFDW2 Is Nothing Then
                 ReDim JISYFDW2(200, z - 1)
+                wKEEP = -1
                 J = 0
             Else
                 J = JISYFDW2.GetLength(1)
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + z)
+                wKEEP = J
             End If
             For n As Integer = 0 To tbuff.Length - 1
                 If tbuff(n) = "" Then Continue For
@@ -221,6 +232,11 @@ Partial Public Class FPDCLASSjH30
             If x >= 0 Then Return True  'データが有ればTrue
 
         Catch ex As Exception
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             Return False
         Finally
 
@@ -233,6 +249,7 @@ Partial Public Class FPDCLASSjH30
     ''' </summary>
     Function DJIY0802FZ02(gFILE As String) As Boolean
         DJIY0802FZ02 = False
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             If File.Exists(gFILE) = False Then Return False
             Dim tbuff() As String = Nothing
@@ -254,10 +271,12 @@ Partial Public Class FPDCLASSjH30
             If z = 0 Then Return True
             If JISYFDW2 Is Nothing Then
                 ReDim JISYFDW2(200, z - 1)
+                wKEEP = -1
                 J = 0
             Else
                 J = JISYFDW2.GetLength(1)
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + z)
+                wKEEP = J
             End If
             For n As Integer = 0 To tbuff.Length - 1
                 If tbuff(n) = "" Then Continue For
@@ -315,6 +334,11 @@ Partial Public Class FPDCLASSjH30
             If x >= 0 Then Return True  'データが有ればTrue
 
         Catch ex As Exception
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             Return False
         Finally
 

@@ -13,6 +13,7 @@ Partial Public Class FPDCLASSjH30
     Public Function DJIY0802FZ03(ByVal gFILE As String) As Boolean
         '病床数与医師数の報告せんデータの読み込み
         Dim W_ret As Boolean = False
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             ' A missing file returns False without touching the table.
             If System.IO.File.Exists(gFILE) = False Then
@@ -56,6 +57,7 @@ Partial Public Class FPDCLASSjH30
                 ' The first call sizes the table to exactly the matching records. The 201 rows are
                 ' more than any reader fills.
                 ReDim JISYFDW2(200, dataCount - 1)
+                wKEEP = -1
                 dtst_idx = 0
             Else
                 ' The old column count is the index of the first new column. Records from this
@@ -65,6 +67,7 @@ Partial Public Class FPDCLASSjH30
                 ' second index. For example, 5 existing columns and dataCount 3 give upper bound 5
                 ' - 1 + 3 = 7, so the new columns are 5 to 7.
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + dataCount)
+                wKEEP = dtst_idx
             End If
 
 
@@ -98,8 +101,8 @@ Partial Public Class FPDCLASSjH30
                     ' From offset 100 the line holds seven groups of 127 characters, each a
                     ' 10-character field followed by nine 13-character fields. Group k starts at
                     ' 100 + 127k, so 481 = 100 + 3 * 127. The last field ends at 989. A matching
-                    ' line shorter than that throws, and the catch returns False while the grown
-                    ' table keeps the columns already filled.
+                    ' line shorter than that throws, and the catch returns False and puts the
+                    ' table back as it was before the call.
                     JISYFDW2(9, cnt + dtst_idx) = iW1.Substring(110, 13).TrimEnd
                     JISYFDW2(10, cnt + dtst_idx) = iW1.Substring(123, 13).TrimEnd
                     JISYFDW2(11, cnt + dtst_idx) = iW1.Substring(136, 13).TrimEnd
@@ -181,8 +184,13 @@ Partial Public Class FPDCLASSjH30
             If cnt >= 0 Then W_ret = True
 
         Catch ex As Exception
-            ' Any read or substring error lands here. Columns added or filled before the error
-            ' remain in JISYFDW2.
+            ' Any read or substring error lands here, and JISYFDW2 is put back as it was before
+            ' the call.
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             W_ret = False
         Finally
             DJIY0802FZ03 = W_ret
@@ -197,6 +205,7 @@ Partial Public Class FPDCLASSjH30
         '医師数の報告せんデータの読み込み
 
         Dim W_ret As Boolean = False
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             If System.IO.File.Exists(gFILE) = False Then
                 W_ret = False
@@ -233,10 +242,12 @@ Partial Public Class FPDCLASSjH30
 
             If JISYFDW2 Is Nothing Then
                 ReDim JISYFDW2(200, dataCount - 1)
+                wKEEP = -1
                 dtst_idx = 0
             Else
                 dtst_idx = JISYFDW2.GetLength(1)
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + dataCount)
+                wKEEP = dtst_idx
             End If
 
 
@@ -340,6 +351,11 @@ Partial Public Class FPDCLASSjH30
             If cnt >= 0 Then W_ret = True
 
         Catch ex As Exception
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             W_ret = False
         Finally
             DJIY0802FZ04 = W_ret
@@ -355,6 +371,7 @@ Partial Public Class FPDCLASSjH30
         '看護職員数の報告せんデータの読み込み
 
         Dim W_ret As Boolean = False
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             If System.IO.File.Exists(gFILE) = False Then
                 W_ret = False
@@ -391,10 +408,12 @@ Partial Public Class FPDCLASSjH30
 
             If JISYFDW2 Is Nothing Then
                 ReDim JISYFDW2(200, dataCount - 1)
+                wKEEP = -1
                 dtst_idx = 0
             Else
                 dtst_idx = JISYFDW2.GetLength(1)
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + dataCount)
+                wKEEP = dtst_idx
             End If
 
 
@@ -453,6 +472,11 @@ Partial Public Class FPDCLASSjH30
             If cnt >= 0 Then W_ret = True
 
         Catch ex As Exception
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             W_ret = False
         Finally
             DJIY0802FZ05 = W_ret

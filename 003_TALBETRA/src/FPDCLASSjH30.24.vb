@@ -13,6 +13,7 @@ Partial Public Class FPDCLASSjH30
     Public Function DJIY0600101(ByVal gFILE As String) As Boolean
         Dim RtnKey As Boolean = False
 
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
 
             'ファイル確認
@@ -63,12 +64,14 @@ Partial Public Class FPDCLASSjH30
             If JISYFDW2 Is Nothing Then
                 ' An upper bound of chCNT - 1 gives exactly chCNT columns.
                 ReDim JISYFDW2(200, chCNT - 1)
+                wKEEP = -1
                 xs = 0
             Else
                 ' New records start after the existing columns. Example: 3 existing columns and 2
                 ' headers give bounds (200, 4), and columns 3 and 4 are filled.
                 xs = JISYFDW2.GetLength(1)
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + chCNT)
+                wKEEP = xs
             End If
 
             '各データ取得
@@ -221,8 +224,12 @@ Partial Public Class FPDCLASSjH30
             Return RtnKey
 
         Catch ex As Exception
-            ' A failure after the resize leaves JISYFDW2 enlarged, with the columns already filled
-            ' kept as they are.
+            ' A failure after the resize puts JISYFDW2 back as it was before the call.
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             RtnKey = False       '読込エラー
             Return RtnKey
         Finally
@@ -235,6 +242,7 @@ Partial Public Class FPDCLASSjH30
     Public Function DJIY0600102(ByVal gFILE As String) As Boolean
         Dim RtnKey As Boolean = False
 
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
 
             'ファイル確認
@@ -282,12 +290,14 @@ Partial Public Class FPDCLASSjH30
 
             If JISYFDW2 Is Nothing Then
                 ReDim JISYFDW2(200, chCNT - 1)
+                wKEEP = -1
                 xs = 0
             Else
                 ' Example: 5 existing columns and 3 questionnaire records give bounds (200, 7),
                 ' and columns 5 to 7 are filled.
                 xs = JISYFDW2.GetLength(1)
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + chCNT)
+                wKEEP = xs
             End If
 
             '各データ取得
@@ -397,7 +407,12 @@ Partial Public Class FPDCLASSjH30
             Return RtnKey
 
         Catch ex As Exception
-            ' A failure after the resize leaves JISYFDW2 enlarged and partly filled.
+            ' A failure after the resize puts JISYFDW2 back as it was before the call.
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             RtnKey = False       '読込エラー
             Return RtnKey
         Finally

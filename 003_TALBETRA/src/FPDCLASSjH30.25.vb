@@ -11,6 +11,7 @@ Partial Public Class FPDCLASSjH30
     Public Function DJIY0600103(ByVal gFILE As String) As Boolean
 
         DJIY0600103 = False
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
 
             If File.Exists(gFILE) = False Then
@@ -57,10 +58,12 @@ Partial Public Class FPDCLASSjH30
             ' rows are 5 to 7.
             If JISYFDW2 Is Nothing Then
                 ReDim JISYFDW2(200, reccnt - 1)
+                wKEEP = -1
                 startDRC = 0
             Else
                 startDRC = JISYFDW2.GetLength(1)
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + reccnt)
+                wKEEP = startDRC
             End If
 
             ' Empty lines are skipped, as in the count pass.
@@ -173,6 +176,11 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             ' Any failure returns False, including a missing file, a decode error or a line too
             ' short for its columns.
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             DJIY0600103 = False
         Finally
 
@@ -187,6 +195,7 @@ Partial Public Class FPDCLASSjH30
     Public Function DJIY0600104(ByVal gFILE As String) As Boolean
 
         DJIY0600104 = False
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
 
             If File.Exists(gFILE) = False Then
@@ -225,12 +234,14 @@ Partial Public Class FPDCLASSjH30
 
             If JISYFDW2 Is Nothing Then
                 ReDim JISYFDW2(200, reccnt - 1)
+                wKEEP = -1
                 startDRC = 0
             Else
                 ' Rows loaded by either method stay in place; new rows start at the current row
                 ' count.
                 startDRC = JISYFDW2.GetLength(1)
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + reccnt)
+                wKEEP = startDRC
             End If
 
             For r As Integer = 0 To datastr.Length - 1
@@ -313,6 +324,11 @@ Partial Public Class FPDCLASSjH30
             Exit Try
 
         Catch ex As Exception
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             DJIY0600104 = False
         Finally
 

@@ -11,6 +11,7 @@ Partial Public Class FPDCLASSjH30
     Function DJIY0600105(ByVal gFILE As String) As Boolean
         Dim JD As Boolean = False
 
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             If Not File.Exists(gFILE) Then
                 JD = False
@@ -56,6 +57,7 @@ Partial Public Class FPDCLASSjH30
 
             If JISYFDW2 Is Nothing Then
                 ReDim JISYFDW2(0 To 200, 0 To MAXCNT - 1)
+                wKEEP = -1
                 MAX = 0
             Else
                 ' MAX is the old column count and so the index of the first new column. Example: 3
@@ -63,9 +65,10 @@ Partial Public Class FPDCLASSjH30
                 ' and 4.
                 MAX = JISYFDW2.GetLength(1)
                 ReDim Preserve JISYFDW2(0 To 200, 0 To JISYFDW2.GetLength(1) - 1 + MAXCNT)
+                wKEEP = MAX
             End If
-            ' From here on, an exception returns False with the table already enlarged and partly
-            ' filled.
+            ' From here on, an exception returns False and puts the table back as it was before
+            ' the call.
             For j As Integer = 0 To CD.Length - 1
                 ' Empty lines are skipped, including the one a final CRLF leaves.
                 If CD(j) = "" Then Continue For
@@ -172,7 +175,12 @@ Partial Public Class FPDCLASSjH30
             If MINS >= 0 Then JD = True
         Catch ex As Exception
             ' Any exception is swallowed here, including Substring past the end of a short line.
-            ' The columns added and filled before it stay in the table.
+            ' The table is put back as it was before the call.
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(0 To 200, 0 To wKEEP - 1)
+            End If
             JD = False
         Finally
 
@@ -187,6 +195,7 @@ Partial Public Class FPDCLASSjH30
     Function DJIY0600106(ByVal gFILE As String) As Boolean
         Dim JD As Boolean = False
 
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             If Not File.Exists(gFILE) Then
                 JD = False
@@ -224,11 +233,13 @@ Partial Public Class FPDCLASSjH30
 
             If JISYFDW2 Is Nothing Then
                 ReDim JISYFDW2(0 To 200, 0 To MAXCNT - 1)
+                wKEEP = -1
                 MAX = 0
             Else
                 ' As above, the new records start at the old column count.
                 MAX = JISYFDW2.GetLength(1)
                 ReDim Preserve JISYFDW2(0 To 200, 0 To JISYFDW2.GetLength(1) - 1 + MAXCNT)
+                wKEEP = MAX
             End If
             For j As Integer = 0 To CD.Length - 1
                 ' Empty lines are skipped, including the one a final CRLF leaves.
@@ -330,6 +341,11 @@ Partial Public Class FPDCLASSjH30
             ' MINS is at least 0 here, since at least one "06" record was counted and written.
             If MINS >= 0 Then JD = True
         Catch ex As Exception
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(0 To 200, 0 To wKEEP - 1)
+            End If
             JD = False
         Finally
 

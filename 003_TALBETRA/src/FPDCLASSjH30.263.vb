@@ -8,6 +8,7 @@ Partial Public Class FPDCLASSjH30
     Function DJIYB02(ByVal gFILE As String) As Boolean
         DJIYB02 = False
 
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
 
             If Not System.IO.File.Exists(gFILE) Then
@@ -44,10 +45,12 @@ Partial Public Class FPDCLASSjH30
             ' lines, i2 = 5, the array grows to (200, 7), and new rows go to indices 5 to 7.
             If JISYFDW2 Is Nothing Then
                 ReDim JISYFDW2(200, ln - 1)
+                wKEEP = -1
                 i2 = 0
             Else
                 i2 = JISYFDW2.GetLength(1)
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + ln)
+                wKEEP = i2
             End If
 
             For i As Integer = 0 To arrWk.Length - 1
@@ -156,8 +159,12 @@ Partial Public Class FPDCLASSjH30
             End If
             Exit Function
         Catch ex As Exception
-            ' Nothing is rolled back. The resized array and any rows written before the failure
-            ' stay in JISYFDW2, so a later call appends after them.
+            ' JISYFDW2 is put back as it was before the call.
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             DJIYB02 = False
         Finally
         End Try

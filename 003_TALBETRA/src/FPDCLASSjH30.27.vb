@@ -7,11 +7,12 @@ Partial Public Class FPDCLASSjH30
 
     ''' <summary>
     ''' Returns True when the file holds no "07" records or at least one was stored. Returns False
-    ''' when the file is missing or any step throws. After a throw, the table keeps any widening and
-    ''' any values written so far.
+    ''' when the file is missing or any step throws. After a throw, the table is put back as it was
+    ''' before the call.
     ''' </summary>
     Function DJIY0600107(ByVal gFILE As String) As Boolean
         DJIY0600107 = False
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             '[1]市町村別特例対象者台帳ヘッダー
             ' 0 DIR0600107_JRKB        　　　---, char//,1//,0//,2//,?//,レコードを識別するコード,1,2
@@ -72,6 +73,7 @@ Partial Public Class FPDCLASSjH30
                 ' For example, 5 records give bounds (200, 4): 201 field slots by 5 record
                 ' columns.
                 ReDim JISYFDW2(200, MX2_Cnt - 1)
+                wKEEP = -1
                 WW_index_MAX = 0
             Else
                 ' New records start after the existing columns. For example, 10 existing columns
@@ -79,6 +81,7 @@ Partial Public Class FPDCLASSjH30
                 ' to 14. Preserve may only change the last dimension, which is the one grown here.
                 WW_index_MAX = JISYFDW2.GetLength(1)
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + MX2_Cnt)
+                wKEEP = WW_index_MAX
             End If
 
 
@@ -157,6 +160,11 @@ Partial Public Class FPDCLASSjH30
                 DJIY0600107 = True
             End If
         Catch ex As Exception
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             DJIY0600107 = False
         Finally
 

@@ -15,6 +15,7 @@ Partial Public Class FPDCLASSjH30
         ' False when the file is missing or reading fails, and True when at least one row is
         ' written or the file has no 01 lines.
         DJIK040511 = False
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
 
             Dim sLine() As String
@@ -63,6 +64,7 @@ Partial Public Class FPDCLASSjH30
                     ' The first call creates the table with 201 columns (0 to 200) and one row per
                     ' record counted.
                     ReDim jISK042w1(200, cnt - 1)
+                    wKEEP = -1
                     gREC_MAX = 0
                 Else
                     ' This is the number of rows already in the table. New records are written
@@ -73,6 +75,7 @@ Partial Public Class FPDCLASSjH30
                     ' along the second index. For example, with 5 rows held and cnt = 3, the new
                     ' upper bound is 5 - 1 + 3 = 7, so rows 5 to 7 are new.
                     ReDim Preserve jISK042w1(200, jISK042w1.GetLength(1) - 1 + cnt)
+                    wKEEP = gREC_MAX
                 End If
 
                 'データ件数分繰り返し
@@ -171,8 +174,8 @@ Partial Public Class FPDCLASSjH30
                         jISK042w1(68, gREC_CNT + gREC_MAX) = objEncoding2.GetString(objDataSJISh, 737, 13).TrimEnd("").Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")     '57
                         jISK042w1(69, gREC_CNT + gREC_MAX) = objEncoding2.GetString(objDataSJISh, 750, 13).TrimEnd("").Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")     '58
                         ' The last field ends at byte 763 + 13 = 776. A 01 line of fewer bytes
-                        ' makes GetString throw, and the method returns False with the rows
-                        ' written so far left in the table.
+                        ' makes GetString throw, and the method returns False and puts the table
+                        ' back as it was before the call.
                         jISK042w1(70, gREC_CNT + gREC_MAX) = objEncoding2.GetString(objDataSJISh, 763, 13).TrimEnd("").Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")     '59
                     End If
                 Next
@@ -182,7 +185,12 @@ Partial Public Class FPDCLASSjH30
             End If
 
         Catch ex As Exception
-            ' Any exception gives False. Rows written before it stay in the table.
+            ' Any exception gives False, and the table is put back as it was before the call.
+            If wKEEP = -1 Then
+                jISK042w1 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve jISK042w1(200, wKEEP - 1)
+            End If
             Return False
 
         Finally
@@ -202,6 +210,7 @@ Partial Public Class FPDCLASSjH30
         ' False when the file is missing or reading fails, and True when at least one row is
         ' written or the file has no 02 lines.
         DJIK040512 = False
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
 
             Dim sLine() As String
@@ -242,6 +251,7 @@ Partial Public Class FPDCLASSjH30
 
                 If jISK042w1 Is Nothing Then
                     ReDim jISK042w1(200, cnt - 1)
+                    wKEEP = -1
                     gREC_MAX = 0
                 Else
                     gREC_MAX = jISK042w1.GetLength(1)
@@ -249,6 +259,7 @@ Partial Public Class FPDCLASSjH30
                     ' held and cnt = 2, the upper bound becomes 9 and rows 8 and 9 are added after
                     ' the existing rows.
                     ReDim Preserve jISK042w1(200, jISK042w1.GetLength(1) - 1 + cnt)
+                    wKEEP = gREC_MAX
                 End If
 
                 'データ件数分繰り返し
@@ -292,8 +303,8 @@ Partial Public Class FPDCLASSjH30
                         jISK042w1(76, gREC_CNT + gREC_MAX) = objEncoding2.GetString(objDataSJISh, 168, 30).TrimEnd("").Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")      '68 現保険者所在地2
                         jISK042w1(77, gREC_CNT + gREC_MAX) = objEncoding2.GetString(objDataSJISh, 198, 30).TrimEnd("").Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")      '69 現保険者所在地3
                         ' The last field ends at byte 228 + 40 = 268. A shorter 02 line makes
-                        ' GetString throw, and the method returns False with the rows written so
-                        ' far left in the table.
+                        ' GetString throw, and the method returns False and puts the table back as
+                        ' it was before the call.
                         jISK042w1(78, gREC_CNT + gREC_MAX) = objEncoding2.GetString(objDataSJISh, 228, 40).TrimEnd("").Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")      '70
                     End If
                 Next
@@ -301,6 +312,11 @@ Partial Public Class FPDCLASSjH30
             End If
 
         Catch ex As Exception
+            If wKEEP = -1 Then
+                jISK042w1 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve jISK042w1(200, wKEEP - 1)
+            End If
             Return False
 
         Finally

@@ -14,10 +14,11 @@ Partial Public Class FPDCLASSjH30
 
     ''' <summary>
     ''' Appends every record whose type code (characters 7-8) is "01" to JISYFDW2, after any rows
-    ''' already there. Returns False if the file is missing or any step throws. A False return can
-    ''' leave the table already grown and partly filled.
+    ''' already there. Returns False if the file is missing or any step throws; a throw puts the
+    ''' table back as it was before the call.
     ''' </summary>
     Public Function DJIY06001Z01(ByVal gFILE As String) As Boolean
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             If System.IO.File.Exists(gFILE) = False Then
                 Return False
@@ -56,12 +57,14 @@ Partial Public Class FPDCLASSjH30
             End If
             If JISYFDW2 Is Nothing Then
                 ReDim JISYFDW2(200, WcntC - 1)
+                wKEEP = -1
                 Y = 0
             Else
                 ' Y is the first new row index. For example, with 3 rows already present and WcntC
                 ' = 2, the table grows to rows 0-4 and this call writes rows 3 and 4.
                 Y = JISYFDW2.GetLength(1)
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + WcntC)
+                wKEEP = Y
             End If
 
             For ix = 0 To InpDat.Length - 1
@@ -176,7 +179,12 @@ Partial Public Class FPDCLASSjH30
 
 
         Catch ex As Exception
-            ' Rows filled before the exception stay in JISYFDW2.
+            ' JISYFDW2 is put back as it was before the call.
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             Return False
         Finally
         End Try
@@ -190,6 +198,7 @@ Partial Public Class FPDCLASSjH30
     ''' apart. Only the field layout from character 100 on differs.
     ''' </summary>
     Public Function DJIY06001Z02(ByVal gFILE As String) As Boolean
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             If System.IO.File.Exists(gFILE) = False Then
                 Return False
@@ -221,10 +230,12 @@ Partial Public Class FPDCLASSjH30
             End If
             If JISYFDW2 Is Nothing Then
                 ReDim JISYFDW2(200, WcntC - 1)
+                wKEEP = -1
                 Y = 0
             Else
                 Y = JISYFDW2.GetLength(1)
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + WcntC)
+                wKEEP = Y
             End If
 
             For ix = 0 To InpDat.Length - 1
@@ -306,6 +317,11 @@ Partial Public Class FPDCLASSjH30
 
 
         Catch ex As Exception
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             Return False
         Finally
         End Try

@@ -14,6 +14,7 @@ Partial Public Class FPDCLASSjH30
     Public Function DJIY06001Z03(ByVal gFILE As String) As Boolean
         DJIY06001Z03 = False
 
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             '存在ﾁｪｯｸ
             If File.Exists(gFILE) = False Then
@@ -62,6 +63,7 @@ Partial Public Class FPDCLASSjH30
             ' different first bound throws and ends in False.
             If JISYFDW2 Is Nothing Then
                 ReDim JISYFDW2(200, IkenCnt - 1)
+                wKEEP = -1
                 CodeWK = 0
             Else
                 ' CodeWK is the number of columns already stored, so new records start right after
@@ -69,6 +71,7 @@ Partial Public Class FPDCLASSjH30
                 ' and the new records go to columns 3 and 4.
                 CodeWK = JISYFDW2.GetLength(1)
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + IkenCnt)
+                wKEEP = CodeWK
             End If
 
             For xx = 0 To VDATA.Length - 1
@@ -99,8 +102,8 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW2(6, LineCount + CodeWK) = VDATA1.Substring(16, 84).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") '予備
 
                     ' A line shorter than 892 characters (offset 879 plus width 13) throws here or
-                    ' below. The catch then returns False, but the table stays enlarged and
-                    ' records already copied stay in it.
+                    ' below. The catch then returns False and puts the table back as it was
+                    ' before the call.
                     JISYFDW2(8, LineCount + CodeWK) = VDATA1.Substring(100, 10).TrimEnd '商号又は名称－フリガナ
                     JISYFDW2(9, LineCount + CodeWK) = VDATA1.Substring(110, 13).TrimEnd '商号又は名称－漢字
                     JISYFDW2(10, LineCount + CodeWK) = VDATA1.Substring(123, 13).TrimEnd '法人種類－フリガナ
@@ -176,6 +179,11 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             ' Any exception, including a short line or a read error, gives False and keeps no
             ' detail.
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             DJIY06001Z03 = False
         Finally
 
@@ -191,6 +199,7 @@ Partial Public Class FPDCLASSjH30
     Public Function DJIY06001Z04(ByVal gFILE As String) As Boolean
         DJIY06001Z04 = False
 
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             '存在ﾁｪｯｸ
             If File.Exists(gFILE) = False Then
@@ -235,12 +244,14 @@ Partial Public Class FPDCLASSjH30
             ' different first bound throws and ends in False.
             If JISYFDW2 Is Nothing Then
                 ReDim JISYFDW2(200, IkenCnt - 1)
+                wKEEP = -1
                 CodeWK = 0
             Else
                 ' New records start after the CodeWK columns already stored, which may include
                 ' type 03 records.
                 CodeWK = JISYFDW2.GetLength(1)
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + IkenCnt)
+                wKEEP = CodeWK
             End If
 
             For xx = 0 To VDATA.Length - 1
@@ -268,8 +279,8 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW2(6, LineCount + CodeWK) = VDATA1.Substring(16, 84).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") '予備
 
                     ' A line shorter than 693 characters (offset 680 plus width 13) throws here or
-                    ' below. The catch returns False, but the table stays enlarged and records
-                    ' already copied stay in it.
+                    ' below. The catch returns False and puts the table back as it was before
+                    ' the call.
                     JISYFDW2(8, LineCount + CodeWK) = VDATA1.Substring(100, 10).TrimEnd '商号又は名称－フリガナ
                     JISYFDW2(9, LineCount + CodeWK) = VDATA1.Substring(110, 13).TrimEnd '商号又は名称－漢字
                     JISYFDW2(10, LineCount + CodeWK) = VDATA1.Substring(123, 13).TrimEnd '法人種類－フリガナ
@@ -328,6 +339,11 @@ Partial Public Class FPDCLASSjH30
             End If
 
         Catch ex As Exception
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             DJIY06001Z04 = False
         Finally
 

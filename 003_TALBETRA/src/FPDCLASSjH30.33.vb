@@ -13,6 +13,7 @@ Partial Public Class FPDCLASSjH30
 
         DJIY0600201 = False
 
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
 
             If Not System.IO.File.Exists(gFILE) Then
@@ -61,6 +62,7 @@ Partial Public Class FPDCLASSjH30
                 ' Records are columns because ReDim Preserve can only change the last dimension.
                 ' New table: 3 matches give bounds (200, 2), which is 201 rows by 3 columns.
                 ReDim JISYFDW2(200, iLines - 1)
+                wKEEP = -1
                 iMaxCol = 0
             Else
                 iMaxCol = JISYFDW2.GetLength(1)
@@ -68,6 +70,7 @@ Partial Public Class FPDCLASSjH30
                 ' with 3 columns and 2 matches, the upper bound becomes 4 and the records land in
                 ' columns 3 and 4.
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + iLines)
+                wKEEP = iMaxCol
             End If
 
             For ii As Integer = 0 To aryLine.Length - 1
@@ -137,8 +140,12 @@ Partial Public Class FPDCLASSjH30
             End If
 
         Catch ex As Exception
-            ' Any failure returns False. The table may already have been enlarged and partly
-            ' filled by then.
+            ' Any failure returns False, and the table is put back as it was before the call.
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             Return False
         Finally
 
@@ -154,6 +161,7 @@ Partial Public Class FPDCLASSjH30
 
         DJIY0600202 = False
 
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
 
             If Not System.IO.File.Exists(gFILE) Then
@@ -193,10 +201,12 @@ Partial Public Class FPDCLASSjH30
 
             If JISYFDW2 Is Nothing Then
                 ReDim JISYFDW2(200, iLines - 1)
+                wKEEP = -1
                 iMaxCol = 0
             Else
                 iMaxCol = JISYFDW2.GetLength(1)
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + iLines)
+                wKEEP = iMaxCol
             End If
 
             For ii As Integer = 0 To aryLine.Length - 1
@@ -268,6 +278,11 @@ Partial Public Class FPDCLASSjH30
             End If
 
         Catch ex As Exception
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             Return False
         Finally
 
@@ -283,6 +298,7 @@ Partial Public Class FPDCLASSjH30
 
         DJIY0600203 = False
 
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
 
             If Not System.IO.File.Exists(gFILE) Then
@@ -322,10 +338,12 @@ Partial Public Class FPDCLASSjH30
 
             If JISYFDW2 Is Nothing Then
                 ReDim JISYFDW2(200, iLines - 1)
+                wKEEP = -1
                 iMaxCol = 0
             Else
                 iMaxCol = JISYFDW2.GetLength(1)
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + iLines)
+                wKEEP = iMaxCol
             End If
 
             For ii As Integer = 0 To aryLine.Length - 1
@@ -415,6 +433,11 @@ Partial Public Class FPDCLASSjH30
             End If
 
         Catch ex As Exception
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             Return False
         Finally
 
@@ -431,6 +454,7 @@ Partial Public Class FPDCLASSjH30
 
         DJIY0600204 = False
 
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
 
             If Not System.IO.File.Exists(gFILE) Then
@@ -470,10 +494,12 @@ Partial Public Class FPDCLASSjH30
 
             If JISYFDW2 Is Nothing Then
                 ReDim JISYFDW2(200, iLines - 1)
+                wKEEP = -1
                 iMaxCol = 0
             Else
                 iMaxCol = JISYFDW2.GetLength(1)
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + iLines)
+                wKEEP = iMaxCol
             End If
 
             For ii As Integer = 0 To aryLine.Length - 1
@@ -544,6 +570,11 @@ Partial Public Class FPDCLASSjH30
             End If
 
         Catch ex As Exception
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             Return False
         Finally
 

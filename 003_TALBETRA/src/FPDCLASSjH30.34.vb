@@ -5,6 +5,7 @@ Partial Public Class FPDCLASSjH30
     ''' </summary>
     Public Function DJIY0600205(gFILE As String) As Boolean
         Dim bRtn As Boolean = False
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             If Not IO.File.Exists(gFILE) Then
                 bRtn = False
@@ -41,6 +42,7 @@ Partial Public Class FPDCLASSjH30
             End If
             If JISYFDW2 Is Nothing Then
                 ReDim JISYFDW2(200, kensu - 1)
+                wKEEP = -1
                 cnt = 0
             Else
                 ' cnt is the number of rows already present, so new rows start right after them.
@@ -48,6 +50,7 @@ Partial Public Class FPDCLASSjH30
                 ' rows 3 and 4.
                 cnt = JISYFDW2.GetLength(1)
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + kensu)
+                wKEEP = cnt
             End If
             For ix As Integer = 0 To sFiles.Length - 1
                 ' Empty lines are skipped, including the one a final CRLF leaves.
@@ -80,8 +83,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW2(6, dataCnt + cnt) = sData.Substring(16, 84).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
 
                     ' A matching line must be at least 686 characters long (673 + 13). A shorter
-                    ' line throws mid-row, and the table keeps its enlarged size and any rows
-                    ' already written.
+                    ' line throws mid-row, and the table is put back as it was before the call.
                     JISYFDW2(8, dataCnt + cnt) = sData.Substring(100, 13).TrimEnd()
 
                     JISYFDW2(9, dataCnt + cnt) = sData.Substring(113, 13).TrimEnd()
@@ -181,7 +183,12 @@ Partial Public Class FPDCLASSjH30
             End If
             Return bRtn
         Catch ex As Exception
-            ' Rows added before the failure remain in JISYFDW2.
+            ' JISYFDW2 is put back as it was before the call.
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             bRtn = False
             Return bRtn
         Finally
@@ -192,6 +199,7 @@ Partial Public Class FPDCLASSjH30
     ''' </summary>
     Public Function DJIY0600206(gFILE As String) As Boolean
         Dim bRtn As Boolean = False
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             If Not IO.File.Exists(gFILE) Then
                 bRtn = False
@@ -221,10 +229,12 @@ Partial Public Class FPDCLASSjH30
             End If
             If JISYFDW2 Is Nothing Then
                 ReDim JISYFDW2(200, kensu - 1)
+                wKEEP = -1
                 cnt = 0
             Else
                 cnt = JISYFDW2.GetLength(1)
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + kensu)
+                wKEEP = cnt
             End If
             For ix As Integer = 0 To sFiles.Length - 1
                 If sFiles(ix) = "" Then
@@ -284,6 +294,11 @@ Partial Public Class FPDCLASSjH30
             End If
             Return bRtn
         Catch ex As Exception
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             bRtn = False
             Return bRtn
         Finally

@@ -11,6 +11,7 @@ Partial Public Class FPDCLASSjH30
     ''' </summary>
     Function DJIY0600301(ByVal gFILE As String) As Boolean
 
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             If Not File.Exists(gFILE) Then Return False
 
@@ -48,6 +49,7 @@ Partial Public Class FPDCLASSjH30
 
             If JISYFDW2 Is Nothing Then
                 ReDim JISYFDW2(200, iY01 - 1)
+                wKEEP = -1
                 sCOL = 0
             Else
                 ' The old column count is also the index of the first new column.
@@ -57,6 +59,7 @@ Partial Public Class FPDCLASSjH30
                 ' Preserve throws. Example: 5 existing columns and 3 new records give bounds (200,
                 ' 7), and the new records go to columns 5 to 7.
                 ReDim Preserve JISYFDW2(200, (JISYFDW2.GetLength(1) - 1) + iY01)
+                wKEEP = sCOL
             End If
 
             For i As Integer = 0 To sLINES.Length - 1
@@ -82,8 +85,8 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW2(5, sW + sCOL) = sLINE.Substring(15, 1).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(6, sW + sCOL) = sLINE.Substring(16, 84).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     ' From here on the line must be at least 926 characters, since the last field
-                    ' ends at 913 + 13. A shorter line throws after the table has grown, and the
-                    ' method returns False with the columns not yet reached left as Nothing.
+                    ' ends at 913 + 13. A shorter line throws, the method returns False, and the
+                    ' table is put back as it was before the call.
                     JISYFDW2(8, sW + sCOL) = sLINE.Substring(100, 13).TrimEnd()
                     JISYFDW2(9, sW + sCOL) = sLINE.Substring(113, 13).TrimEnd()
                     JISYFDW2(10, sW + sCOL) = sLINE.Substring(126, 10).TrimEnd()
@@ -161,6 +164,11 @@ Partial Public Class FPDCLASSjH30
             End If
 
         Catch ex As Exception
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             Return False
         End Try
 
@@ -172,6 +180,7 @@ Partial Public Class FPDCLASSjH30
     ''' </summary>
     Function DJIY0600302(ByVal gFILE As String) As Boolean
 
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             If Not File.Exists(gFILE) Then Return False
 
@@ -204,11 +213,13 @@ Partial Public Class FPDCLASSjH30
 
             If JISYFDW2 Is Nothing Then
                 ReDim JISYFDW2(200, iY01 - 1)
+                wKEEP = -1
                 sCOL = 0
             Else
                 sCOL = JISYFDW2.GetLength(1)
 
                 ReDim Preserve JISYFDW2(200, (JISYFDW2.GetLength(1) - 1) + iY01)
+                wKEEP = sCOL
             End If
 
             For i As Integer = 0 To sLINES.Length - 1
@@ -288,6 +299,11 @@ Partial Public Class FPDCLASSjH30
             End If
 
         Catch ex As Exception
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             Return False
         End Try
 

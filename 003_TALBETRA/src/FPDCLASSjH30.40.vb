@@ -21,6 +21,7 @@ Partial Public Class FPDCLASSjH30
         '***************************************************************************
         DJIY0600401 = False
 
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
 
             '２．入力データの読込み処理
@@ -77,6 +78,7 @@ Partial Public Class FPDCLASSjH30
             If JISYFDW2 Is Nothing Then
                 'ワークの領域設定
                 ReDim JISYFDW2(200, wRecCount - 1)
+                wKEEP = -1
                 wCountNo = 0
             Else
                 wCountNo = JISYFDW2.GetLength(1)
@@ -85,6 +87,7 @@ Partial Public Class FPDCLASSjH30
                 ' records held and 3 new ones, wCountNo is 5, the upper bound grows to 7 and the
                 ' new rows go to columns 5, 6 and 7.
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + wRecCount)
+                wKEEP = wCountNo
             End If
 
 
@@ -162,8 +165,8 @@ Partial Public Class FPDCLASSjH30
                         JISYFDW2(48, wSetCN + wCountNo) = wTxtKMK.Substring(593, 13).TrimEnd  '２．決定額
                         JISYFDW2(49, wSetCN + wCountNo) = wTxtKMK.Substring(606, 13).TrimEnd   '３．調定年月
                         ' A line must be at least 632 characters here (619 + 13). A shorter one
-                        ' throws, the method returns False, and the table keeps its new size and
-                        ' the rows already written.
+                        ' throws, the method returns False, and the table is put back as it was
+                        ' before the call.
                         JISYFDW2(50, wSetCN + wCountNo) = wTxtKMK.Substring(619, 13).TrimEnd  '４．備考
                     End If
                 End If
@@ -177,6 +180,11 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             ' The exception is discarded, so callers see only False, the same as for a missing
             ' file.
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             DJIY0600401 = False
         Finally
 
@@ -195,6 +203,7 @@ Partial Public Class FPDCLASSjH30
         '***************************************************************************
         DJIY0600402 = False
 
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
 
             '２．入力データの読込み処理
@@ -240,11 +249,13 @@ Partial Public Class FPDCLASSjH30
             If JISYFDW2 Is Nothing Then
                 'ワークの領域設定
                 ReDim JISYFDW2(200, wRecCount - 1)
+                wKEEP = -1
                 wCountNo = 0
             Else
                 wCountNo = JISYFDW2.GetLength(1)
                 ' New rows start at column wCountNo, the number of records already held.
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + wRecCount)
+                wKEEP = wCountNo
             End If
 
 
@@ -336,6 +347,11 @@ Partial Public Class FPDCLASSjH30
             End If
             Exit Try
         Catch ex As Exception
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             DJIY0600402 = False
         Finally
 

@@ -13,6 +13,7 @@ Partial Public Class FPDCLASSjH30
 
         DJIY0601101 = False
 
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
 
             If File.Exists(gFILE) = False Then
@@ -72,6 +73,7 @@ Partial Public Class FPDCLASSjH30
             If JISYFDW2 Is Nothing Then
                 ' Sized for exactly RWCNT rows, indexed 0 to RWCNT - 1.
                 ReDim JISYFDW2(200, RWCNT - 1)
+                wKEEP = -1
                 sRow = 0
             Else
                 sRow = JISYFDW2.GetLength(1)
@@ -80,6 +82,7 @@ Partial Public Class FPDCLASSjH30
                 ' count, so the new rows start right after the existing ones. With 5 rows and
                 ' RWCNT = 3, sRow = 5 and the new upper bound is 4 + 3 = 7, giving rows 5 to 7.
                 ReDim Preserve JISYFDW2(200, (JISYFDW2.GetLength(1) - 1) + RWCNT)
+                wKEEP = sRow
             End If
 
             'データの格納
@@ -157,15 +160,15 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW2(48, SEQESREK + sRow) = strRec.Substring(593, 13).TrimEnd() '点
                     JISYFDW2(49, SEQESREK + sRow) = strRec.Substring(606, 13).TrimEnd() '単位数
                     ' A matching record must be at least 632 characters (619 + 13) long. A shorter
-                    ' one throws, the call returns False, and the rows already reserved and partly
-                    ' filled remain in the table.
+                    ' one throws, the call returns False, and the table is put back as it was
+                    ' before the call.
                     JISYFDW2(50, SEQESREK + sRow) = strRec.Substring(619, 13).TrimEnd()
 
                 End If
 
             Next
 
-            ' Returns True only if at least one row was stored. When the first line is empty, the
+            ' Returns True only if at least one row was stored. When no line holds a record, the
             ' table has already grown but the call returns False.
             If SEQESREK >= 0 Then
                 DJIY0601101 = True
@@ -174,6 +177,11 @@ Partial Public Class FPDCLASSjH30
             Exit Function
 
         Catch ex As Exception
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             DJIY0601101 = False
         Finally
         End Try
@@ -184,6 +192,7 @@ Partial Public Class FPDCLASSjH30
 
         DJIY0601102 = False
 
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
 
             If File.Exists(gFILE) = False Then
@@ -234,12 +243,14 @@ Partial Public Class FPDCLASSjH30
 
             If JISYFDW2 Is Nothing Then
                 ReDim JISYFDW2(200, RWCNT - 1)
+                wKEEP = -1
                 sRow = 0
             Else
                 sRow = JISYFDW2.GetLength(1)
                 ' Appends after the existing rows in the same way as DJIY0601101. The column bound
                 ' must stay 200 for Preserve to succeed.
                 ReDim Preserve JISYFDW2(200, (JISYFDW2.GetLength(1) - 1) + RWCNT)
+                wKEEP = sRow
             End If
 
             'データの格納
@@ -324,7 +335,12 @@ Partial Public Class FPDCLASSjH30
 
         Catch ex As Exception
             ' Any exception, including a record too short for the offsets above, ends the call
-            ' with False. Rows stored before the failure stay in the table.
+            ' with False, and the table is put back as it was before the call.
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             DJIY0601102 = False
 
         Finally
@@ -336,6 +352,7 @@ Partial Public Class FPDCLASSjH30
 
         DJIY0601103 = False
 
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
 
             If File.Exists(gFILE) = False Then
@@ -385,12 +402,14 @@ Partial Public Class FPDCLASSjH30
             End If
             If JISYFDW2 Is Nothing Then
                 ReDim JISYFDW2(200, RWCNT - 1)
+                wKEEP = -1
                 sRow = 0
             Else
                 sRow = JISYFDW2.GetLength(1)
                 ' Appends after the existing rows in the same way as DJIY0601101. The column bound
                 ' must stay 200 for Preserve to succeed.
                 ReDim Preserve JISYFDW2(200, (JISYFDW2.GetLength(1) - 1) + RWCNT)
+                wKEEP = sRow
             End If
 
             'データの格納
@@ -475,6 +494,11 @@ Partial Public Class FPDCLASSjH30
             Exit Function
 
         Catch ex As Exception
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             DJIY0601103 = False
 
         Finally

@@ -12,6 +12,7 @@ Partial Public Class FPDCLASSjH30
         ' True earlier without touching the table.
         Dim rtncd As Boolean = False
 
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             ' ファイルチェック
             If System.IO.File.Exists(gFILE) = False Then
@@ -67,6 +68,7 @@ Partial Public Class FPDCLASSjH30
             If JISYFDW2 Is Nothing Then
                 'JISYFDW2が設定されていない場合は新規で設定
                 ReDim JISYFDW2(200, cnt - 1)
+                wKEEP = -1
                 ' An upper bound of cnt - 1 gives exactly cnt row slots. For example, cnt = 4
                 ' gives rows 0–3.
                 lngCOL = 0
@@ -77,6 +79,7 @@ Partial Public Class FPDCLASSjH30
                 ' rows already present and cnt = 2, the upper bound becomes 4, lngCOL is 3, and
                 ' the new rows go to 3 and 4. The field dimension stays at 200.
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + cnt)
+                wKEEP = lngCOL
             End If
 
             '読込文字列数分繰り返し処理
@@ -172,8 +175,12 @@ Partial Public Class FPDCLASSjH30
 
 
         Catch ex As Exception
-            ' Any exception returns False. The table may already have been enlarged and partly
-            ' filled by this call.
+            ' Any exception returns False, and the table is put back as it was before the call.
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             Return False
         Finally
         End Try
@@ -194,6 +201,7 @@ Partial Public Class FPDCLASSjH30
         ' True earlier.
         Dim rtncd As Boolean = False
 
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             ' ファイルチェック
             If System.IO.File.Exists(gFILE) = False Then
@@ -245,12 +253,14 @@ Partial Public Class FPDCLASSjH30
             If JISYFDW2 Is Nothing Then
                 'JISYFDW2が設定されていない場合は新規で設定
                 ReDim JISYFDW2(200, cnt - 1)
+                wKEEP = -1
                 lngCOL = 0
             Else
                 'JISYFDW2が設定されている場合はサイズ変更
                 lngCOL = JISYFDW2.GetLength(1)
                 ' Appends cnt row slots after the existing rows, which start at lngCOL.
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + cnt)
+                wKEEP = lngCOL
             End If
 
             '読込文字列数分繰り返し処理
@@ -339,8 +349,12 @@ Partial Public Class FPDCLASSjH30
 
 
         Catch ex As Exception
-            ' Any exception returns False, possibly after the table was already enlarged and
-            ' partly filled.
+            ' Any exception returns False, and the table is put back as it was before the call.
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             Return False
         Finally
         End Try
@@ -361,6 +375,7 @@ Partial Public Class FPDCLASSjH30
         ' True earlier.
         Dim rtncd As Boolean = False
 
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             ' ファイルチェック
             If System.IO.File.Exists(gFILE) = False Then
@@ -410,12 +425,14 @@ Partial Public Class FPDCLASSjH30
             If JISYFDW2 Is Nothing Then
                 'JISYFDW2が設定されていない場合は新規で設定
                 ReDim JISYFDW2(200, cnt - 1)
+                wKEEP = -1
                 lngCOL = 0
             Else
                 'JISYFDW2が設定されている場合はサイズ変更
                 lngCOL = JISYFDW2.GetLength(1)
                 ' Appends cnt row slots after the existing rows, which start at lngCOL.
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + cnt)
+                wKEEP = lngCOL
             End If
 
             '読込文字列数分繰り返し処理
@@ -502,8 +519,12 @@ Partial Public Class FPDCLASSjH30
 
 
         Catch ex As Exception
-            ' Any exception returns False. The table may already have been enlarged and partly
-            ' filled by this call.
+            ' Any exception returns False, and the table is put back as it was before the call.
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             Return False
         Finally
         End Try

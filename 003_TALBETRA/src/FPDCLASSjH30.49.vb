@@ -13,6 +13,7 @@ Partial Public Class FPDCLASSjH30
 
     Public Function DJIY06011104(ByVal gFILE As String) As Boolean '成功すればTrue
         DJIY06011104 = False
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             'テキストファイルの存在確認を行う
             If File.Exists(gFILE) = False Then
@@ -67,12 +68,14 @@ Partial Public Class FPDCLASSjH30
                     ' ReDim Preserve can only resize the last dimension, so records run along the
                     ' second dimension and the 201 fields along the first.
                     ReDim JISYFDW2(200, NA - 1)
+                    wKEEP = -1
                     num = 0
                 Case Else
                     ' New records are appended after existing ones. For example, 3 loaded columns
                     ' and NA = 2 give num = 3 and fill columns 3 and 4.
                     num = JISYFDW2.GetLength(1)
                     ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + NA)
+                    wKEEP = num
             End Select
 
 
@@ -141,7 +144,12 @@ Partial Public Class FPDCLASSjH30
             Exit Try ' 正しく終了した場合
 
         Catch e As Exception
-            ' Columns written before the exception stay in the table.
+            ' The table is put back as it was before the call.
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             DJIY06011104 = False
         Finally
 

@@ -11,6 +11,7 @@ Partial Public Class FPDCLASSjH30
         ' than the fixed layout. Returns True when no type "01" record exists, leaving the table
         ' untouched, or when at least one row was added.
         DJIY060111Z01 = False
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
 
 
@@ -55,6 +56,7 @@ Partial Public Class FPDCLASSjH30
             If JISYFDW2 Is Nothing Then
 
                 ReDim JISYFDW2(200, KAISU - 1)
+                wKEEP = -1
                 ARRY2BOTTOM = 0
             Else
                 ' The old row count becomes the first new row index. For example, 5 rows (0-4) and
@@ -64,6 +66,7 @@ Partial Public Class FPDCLASSjH30
                 ' The first bound must stay 200, because ReDim Preserve throws if any dimension
                 ' but the last changes.
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + KAISU)
+                wKEEP = ARRY2BOTTOM
 
             End If
 
@@ -162,6 +165,11 @@ Partial Public Class FPDCLASSjH30
 
 
         Catch ex As Exception
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             DJIY060111Z01 = False
         Finally
         End Try
@@ -174,6 +182,7 @@ Partial Public Class FPDCLASSjH30
 
         ' Same contract as DJIY060111Z01, but for record types "02" and "03".
         DJIY060111Z02 = False
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
 
 
@@ -214,6 +223,7 @@ Partial Public Class FPDCLASSjH30
             If JISYFDW2 Is Nothing Then
 
                 ReDim JISYFDW2(200, KAISU - 1)
+                wKEEP = -1
                 ARRY2BOTTOM = 0
             Else
                 ARRY2BOTTOM = JISYFDW2.GetLength(1)
@@ -221,6 +231,7 @@ Partial Public Class FPDCLASSjH30
                 ' Same growth rule: new rows start at the old row count, and the first bound must
                 ' stay 200.
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + KAISU)
+                wKEEP = ARRY2BOTTOM
 
             End If
 
@@ -287,6 +298,11 @@ Partial Public Class FPDCLASSjH30
             End If
 
         Catch ex As Exception
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             DJIY060111Z02 = False
         Finally
         End Try

@@ -4,6 +4,7 @@ Partial Public Class FPDCLASSjH30
 
         DJIY0601201 = False
 
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             If System.IO.File.Exists(gFILE) = False Then
                 DJIY0601201 = False
@@ -50,12 +51,14 @@ Partial Public Class FPDCLASSjH30
             If JISYFDW2 Is Nothing Then
                 ' 201 field rows (0 to 200) by cnt record columns.
                 ReDim JISYFDW2(200, (cnt - 1))
+                wKEEP = -1
                 tcnt = 0
             Else
                 ' Example: with 5 records already held and 3 in this file, tcnt is 5, the table
                 ' becomes (200, 7), and the new records fill columns 5 to 7.
                 tcnt = JISYFDW2.GetLength(1)
                 ReDim Preserve JISYFDW2(200, (JISYFDW2.GetLength(1) - 1) + cnt)
+                wKEEP = tcnt
             End If
 
             ' Empty lines are skipped, as in the count pass.
@@ -87,8 +90,8 @@ Partial Public Class FPDCLASSjH30
                         JISYFDW2(6, rcnt + tcnt) = rstr.Substring(16, 84).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")
 
                         ' A summary line must be at least 534 characters long (521 + 13). A
-                        ' shorter one throws, and the Catch returns False. The table then keeps
-                        ' its enlarged size, along with the records written so far.
+                        ' shorter one throws, and the Catch returns False and puts the table back
+                        ' as it was before the call.
                         JISYFDW2(8, rcnt + tcnt) = rstr.Substring(100, 13).TrimEnd()
                         JISYFDW2(9, rcnt + tcnt) = rstr.Substring(113, 13).TrimEnd()
                         JISYFDW2(10, rcnt + tcnt) = rstr.Substring(126, 10).TrimEnd()
@@ -137,7 +140,12 @@ Partial Public Class FPDCLASSjH30
 
             Exit Try
         Catch ex As Exception
-            ' Any exception ends the call with False, and nothing written to JISYFDW2 is undone.
+            ' Any exception ends the call with False and puts JISYFDW2 back as it was before the call.
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             DJIY0601201 = False
         Finally
 
@@ -150,6 +158,7 @@ Partial Public Class FPDCLASSjH30
 
         DJIY0601202 = False
 
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             If System.IO.File.Exists(gFILE) = False Then
                 DJIY0601202 = False
@@ -185,11 +194,13 @@ Partial Public Class FPDCLASSjH30
 
             If JISYFDW2 Is Nothing Then
                 ReDim JISYFDW2(200, (cnt - 1))
+                wKEEP = -1
                 tcnt = 0
             Else
                 tcnt = JISYFDW2.GetLength(1)
                 ' Same growth as in DJIY0601201. The first bound must stay 200 here too.
                 ReDim Preserve JISYFDW2(200, (JISYFDW2.GetLength(1) - 1) + cnt)
+                wKEEP = tcnt
             End If
 
             For i As Integer = 0 To tArray.Length - 1
@@ -268,6 +279,11 @@ Partial Public Class FPDCLASSjH30
 
             Exit Try
         Catch ex As Exception
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             DJIY0601202 = False
         Finally
 
@@ -280,6 +296,7 @@ Partial Public Class FPDCLASSjH30
 
         DJIY06012101 = False
 
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             If System.IO.File.Exists(gFILE) = False Then
                 DJIY06012101 = False
@@ -317,10 +334,12 @@ Partial Public Class FPDCLASSjH30
             ' the new records follow it.
             If JISYFDW2 Is Nothing Then
                 ReDim JISYFDW2(200, (cnt - 1))
+                wKEEP = -1
                 tcnt = 0
             Else
                 tcnt = JISYFDW2.GetLength(1)
                 ReDim Preserve JISYFDW2(200, (JISYFDW2.GetLength(1) - 1) + cnt)
+                wKEEP = tcnt
             End If
 
             For i As Integer = 0 To tArray.Length - 1
@@ -392,6 +411,11 @@ Partial Public Class FPDCLASSjH30
 
             Exit Try
         Catch ex As Exception
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             DJIY06012101 = False
         Finally
 

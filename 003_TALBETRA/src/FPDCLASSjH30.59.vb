@@ -13,6 +13,7 @@ Partial Public Class FPDCLASSjH30
         Dim s As String() = Nothing
 
         DJIY06012102 = False
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             If System.IO.File.Exists(gFILE) = False Then Exit Function
             Dim r As String = ""
@@ -51,6 +52,7 @@ Partial Public Class FPDCLASSjH30
             ' one. Each row holds 201 fields (0 to 200).
             If JISYFDW2 Is Nothing Then
                 ReDim JISYFDW2(200, trk - 1)
+                wKEEP = -1
                 PNTF = 0
             Else
                 ' PNTF is the old row count, so new rows start after the existing ones. For
@@ -58,6 +60,7 @@ Partial Public Class FPDCLASSjH30
                 ' and 7 are filled.
                 PNTF = JISYFDW2.GetLength(1)
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + trk)
+                wKEEP = PNTF
             End If
 
             For i As Integer = 0 To s.Length - 1
@@ -93,8 +96,8 @@ Partial Public Class FPDCLASSjH30
 
                     JISYFDW2(6, cnt + PNTF) = r.Substring(16, 84).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
 
-                    ' The last field ends at position 573, so a shorter "02" line throws. Rows
-                    ' filled before the throw remain in the enlarged table.
+                    ' The last field ends at position 573, so a shorter "02" line throws, and the
+                    ' table is put back as it was before the call.
                     JISYFDW2(8, cnt + PNTF) = r.Substring(100, 13).TrimEnd()
                     JISYFDW2(9, cnt + PNTF) = r.Substring(113, 13).TrimEnd()
                     JISYFDW2(10, cnt + PNTF) = r.Substring(126, 10).TrimEnd()
@@ -146,6 +149,11 @@ Partial Public Class FPDCLASSjH30
 
             End If
         Catch ex As Exception
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             DJIY06012102 = False
             Exit Function
         Finally
@@ -159,6 +167,7 @@ Partial Public Class FPDCLASSjH30
         Dim s() As String = Nothing
 
         DJIY06012103 = False
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             If System.IO.File.Exists(gFILE) = False Then Exit Function
             Dim r As String = ""
@@ -193,12 +202,14 @@ Partial Public Class FPDCLASSjH30
             End If
             If JISYFDW2 Is Nothing Then
                 ReDim JISYFDW2(200, trk - 1)
+                wKEEP = -1
                 PNTF = 0
             Else
                 ' New rows are appended after the existing PNTF rows. The fields-per-row dimension
                 ' stays fixed at 201.
                 PNTF = JISYFDW2.GetLength(1)
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + trk)
+                wKEEP = PNTF
             End If
 
             For i As Integer = 0 To s.Length - 1
@@ -234,7 +245,7 @@ Partial Public Class FPDCLASSjH30
                         JISYFDW2(6, cnt + PNTF) = r.Substring(16, 84).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
 
                         ' The last field ends at position 412, so a shorter record of these kinds
-                        ' throws. Rows already filled remain in the table.
+                        ' throws, and the table is put back as it was before the call.
                         JISYFDW2(8, cnt + PNTF) = r.Substring(100, 13).TrimEnd()
                         JISYFDW2(9, cnt + PNTF) = r.Substring(113, 13).TrimEnd()
                         JISYFDW2(10, cnt + PNTF) = r.Substring(126, 13).TrimEnd()
@@ -272,6 +283,11 @@ Partial Public Class FPDCLASSjH30
 
             End If
         Catch ex As Exception
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             DJIY06012103 = False
             Exit Function
         Finally

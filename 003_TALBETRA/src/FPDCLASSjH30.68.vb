@@ -7,6 +7,7 @@ Partial Public Class FPDCLASSjH30
     Public Function DJIY0603101(ByVal gFILE As String) As Boolean
         Dim RtnVal As Boolean = False '返却値
 
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
 
             ' A missing file returns False, while an existing file with no matching records
@@ -59,6 +60,7 @@ Partial Public Class FPDCLASSjH30
                 ' On first use the table is sized to exactly the number of matching records
                 ' counted above. ListMax is at least 1 here, so the upper bound is never negative.
                 ReDim JISYFDW2(200, ListMax - 1)
+                wKEEP = -1
                 data_idx = 0
             Else
                 data_idx = JISYFDW2.GetLength(1)
@@ -68,6 +70,7 @@ Partial Public Class FPDCLASSjH30
                 ' matching records, data_idx is 3, the bounds become (200, 4), and the new records
                 ' go into columns 3 and 4.
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + ListMax)
+                wKEEP = data_idx
             End If
 
             'レコード数分ループ
@@ -197,8 +200,13 @@ Partial Public Class FPDCLASSjH30
             End If
 
         Catch ex As Exception
-            ' Any exception, whether from the read, a short line or an index, gives False. Columns
-            ' this call already added and filled stay in the table.
+            ' Any exception, whether from the read, a short line or an index, gives False, and the
+            ' table is put back as it was before the call.
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             RtnVal = False
         Finally
         End Try
@@ -213,6 +221,7 @@ Partial Public Class FPDCLASSjH30
     Public Function DJIY0603102(ByVal gFILE As String) As Boolean
         Dim RtnVal As Boolean = False '返却値
 
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
 
             If System.IO.File.Exists(gFILE) = False Then
@@ -249,12 +258,14 @@ Partial Public Class FPDCLASSjH30
 
             If JISYFDW2 Is Nothing Then
                 ReDim JISYFDW2(200, ListMax - 1)
+                wKEEP = -1
                 data_idx = 0
             Else
                 data_idx = JISYFDW2.GetLength(1)
                 ' Same append rule as in DJIY0603101. Type 02 records go after any columns left by
                 ' earlier calls, including type 01 columns.
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + ListMax)
+                wKEEP = data_idx
             End If
 
             'レコード数分ループ
@@ -369,6 +380,11 @@ Partial Public Class FPDCLASSjH30
             End If
 
         Catch ex As Exception
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             RtnVal = False
         Finally
         End Try
@@ -384,6 +400,7 @@ Partial Public Class FPDCLASSjH30
     Public Function DJIY0603103(ByVal gFILE As String) As Boolean
         Dim RtnVal As Boolean = False '返却値
 
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
 
             If System.IO.File.Exists(gFILE) = False Then
@@ -420,12 +437,14 @@ Partial Public Class FPDCLASSjH30
 
             If JISYFDW2 Is Nothing Then
                 ReDim JISYFDW2(200, ListMax - 1)
+                wKEEP = -1
                 data_idx = 0
             Else
                 data_idx = JISYFDW2.GetLength(1)
                 ' Same append rule as in DJIY0603101. Type 03 columns follow whatever earlier
                 ' calls stored.
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + ListMax)
+                wKEEP = data_idx
             End If
 
             'レコード数分ループ
@@ -479,6 +498,11 @@ Partial Public Class FPDCLASSjH30
             End If
 
         Catch ex As Exception
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             RtnVal = False
         Finally
         End Try

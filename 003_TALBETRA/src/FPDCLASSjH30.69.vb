@@ -11,6 +11,7 @@ Partial Public Class FPDCLASSjH30
     Public Function DJIY0603104(ByVal gFILE As String) As Boolean
         '純資産等変動計算書データ作成
         Dim blnRtn As Boolean = False
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
 
             If System.IO.File.Exists(gFILE) = False Then
@@ -54,6 +55,7 @@ Partial Public Class FPDCLASSjH30
             ' ReDim Preserve can only resize the last dimension, which is why records are columns.
             If JISYFDW2 Is Nothing Then
                 ReDim JISYFDW2(200, intALLCNT - 1)
+                wKEEP = -1
                 MAX = 0
             Else
                 ' For example, if the table already has 5 columns and the file holds 3 matches,
@@ -61,6 +63,7 @@ Partial Public Class FPDCLASSjH30
                 ' 5, 6 and 7.
                 MAX = JISYFDW2.GetLength(1)
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + intALLCNT)
+                wKEEP = MAX
             End If
 
             For i = 0 To rStr.Length - 1
@@ -90,7 +93,7 @@ Partial Public Class FPDCLASSjH30
                         JISYFDW2(5, cnt + MAX) = rStr2.Substring(15, 1).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                         JISYFDW2(6, cnt + MAX) = rStr2.Substring(16, 84).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                         ' Every matched line must be at least 885 characters long (872 + 13). A
-                        ' shorter line throws, and columns added by the ReDim stay in the table.
+                        ' shorter line throws, and the table is put back as it was before the call.
                         JISYFDW2(8, cnt + MAX) = rStr2.Substring(100, 13).TrimEnd ''前々期首残高
                         JISYFDW2(9, cnt + MAX) = rStr2.Substring(113, 13).TrimEnd ''前々期末残高
                         JISYFDW2(10, cnt + MAX) = rStr2.Substring(126, 13).TrimEnd ''前期首残高
@@ -166,8 +169,13 @@ Partial Public Class FPDCLASSjH30
             Return blnRtn
 
         Catch ex As Exception
-            ' This covers short lines and read errors. Columns filled before the failure remain in
-            ' the table.
+            ' This covers short lines and read errors. The table is put back as it was before the
+            ' call.
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             Return False
         Finally
         End Try
@@ -180,6 +188,7 @@ Partial Public Class FPDCLASSjH30
     Public Function DJIY0603105(ByVal gFILE As String) As Boolean
         '連結純資産等変動計算書データ作成
         Dim blnRtn As Boolean = False
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
 
             If System.IO.File.Exists(gFILE) = False Then
@@ -219,11 +228,13 @@ Partial Public Class FPDCLASSjH30
 
             If JISYFDW2 Is Nothing Then
                 ReDim JISYFDW2(200, intALLCNT - 1)
+                wKEEP = -1
                 MAX = 0
             Else
                 MAX = JISYFDW2.GetLength(1)
                 ' Existing columns are kept, and the new records start at column MAX.
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + intALLCNT)
+                wKEEP = MAX
             End If
 
             For i = 0 To rStr.Length - 1
@@ -280,6 +291,11 @@ Partial Public Class FPDCLASSjH30
             Return blnRtn
 
         Catch ex As Exception
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             Return False
         Finally
         End Try

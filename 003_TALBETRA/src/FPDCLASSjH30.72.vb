@@ -9,6 +9,7 @@ Partial Public Class FPDCLASSjH30
     ''' <returns>結果</returns>
     Public Function DJIY06031Z01(ByVal gFILE As String) As Boolean
         DJIY06031Z01 = False
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             ' A missing file returns False without touching the table.
             If IO.File.Exists(gFILE) = False Then
@@ -41,6 +42,7 @@ Partial Public Class FPDCLASSjH30
             End If
             If JISYFDW2 Is Nothing Then
                 ReDim JISYFDW2(200, iL - 1)
+                wKEEP = -1
                 iX1 = 0
             Else
                 ' iX1 is the current row count and so the index of the first new row.
@@ -49,6 +51,7 @@ Partial Public Class FPDCLASSjH30
                 ' second index. With 5 rows loaded and iL = 3, the bounds become (200, 7) and the
                 ' new rows go to 5 through 7.
                 ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + iL)
+                wKEEP = iX1
             End If
             For i As Integer = 0 To pCSVDAT.Length - 1
                 ' Empty lines are skipped, including the one a final CRLF leaves.
@@ -72,8 +75,7 @@ Partial Public Class FPDCLASSjH30
                 JISYFDW2(5, ix2 + iX1) = WORK0.Substring(15, 1).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")
                 ' DJIY0701FAL pads the name field, so the character offsets match the byte layout.
                 ' The last field ends at 956 + 13 = 969, so a shorter line throws. The Catch turns
-                ' that into False, but the array has already been resized and earlier rows
-                ' written.
+                ' that into False and puts the array back as it was before the call.
                 JISYFDW2(6, ix2 + iX1) = WORK0.Substring(16, 84).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")
                 JISYFDW2(8, ix2 + iX1) = WORK0.Substring(100, 6).TrimEnd()
                 JISYFDW2(9, ix2 + iX1) = WORK0.Substring(106, 6).TrimEnd()
@@ -154,6 +156,11 @@ Partial Public Class FPDCLASSjH30
             Exit Function
 
         Catch ex As Exception
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             DJIY06031Z01 = False
         Finally
 

@@ -8,6 +8,7 @@ Partial Public Class FPDCLASSjH30
     ''' </summary>
     Public Function DJIY0603201(ByVal gFILE As String) As Boolean
         Dim JS_flg As Boolean = False
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
 
             If System.IO.File.Exists(gFILE) = False Then
@@ -57,6 +58,7 @@ Partial Public Class FPDCLASSjH30
                     ' The first call sizes the table to exactly the matching record count, so rows
                     ' run from 0 to count minus 1.
                     ReDim JISYFDW2(200, vntLEN01 - 1)
+                    wKEEP = -1
                     vlngFLG = 0
                 Else
                     ' The row offset must be read before the ReDim below. It is the number of rows
@@ -67,6 +69,7 @@ Partial Public Class FPDCLASSjH30
                     ' ReDim Preserve can only change the last dimension. That is why the row is
                     ' the second index and the 201 columns are the first.
                     ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + vntLEN01)
+                    wKEEP = vlngFLG
                 End If
             End If
 
@@ -102,8 +105,8 @@ Partial Public Class FPDCLASSjH30
                     ' right-aligned value keeps its leading blanks.
                     JISYFDW2(6, vlngLINE + vlngFLG) = strRecord.Substring(16, 84).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")    '漢字氏名
                     ' The slices below run back to back, and the last one ends at position 584. A
-                    ' shorter 01 record makes Substring throw partway through, after the table has
-                    ' already been grown for it.
+                    ' shorter 01 record makes Substring throw partway through, and the table is put
+                    ' back as it was before the call.
                     JISYFDW2(8, vlngLINE + vlngFLG) = strRecord.Substring(100, 13).TrimEnd  '12131 現金支給額（年金）
                     JISYFDW2(9, vlngLINE + vlngFLG) = strRecord.Substring(113, 6).TrimEnd()  '支給月
                     JISYFDW2(12, vlngLINE + vlngFLG) = strRecord.Substring(119, 13).TrimEnd  '12132 現金支給額（一時）
@@ -164,8 +167,13 @@ Partial Public Class FPDCLASSjH30
                 Return False
             End If
         Catch ex As Exception
-            ' Any exception, such as a short record or an unreadable file, ends up here. Rows
-            ' reserved before the failure stay in the table.
+            ' Any exception, such as a short record or an unreadable file, ends up here, and the
+            ' table is put back as it was before the call.
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             Return False
         Finally
 
@@ -179,6 +187,7 @@ Partial Public Class FPDCLASSjH30
     ''' </summary>
     Public Function DJIY0603202(ByVal gFILE As String) As Boolean
         Dim JS_flg As Boolean = False
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
 
             If System.IO.File.Exists(gFILE) = False Then
@@ -218,12 +227,14 @@ Partial Public Class FPDCLASSjH30
             Else
                 If JISYFDW2 Is Nothing Then
                     ReDim JISYFDW2(200, vntLEN01 - 1)
+                    wKEEP = -1
                     vlngFLG = 0
                 Else
                     ' Read the existing row count before resizing; new 02 rows are placed after
                     ' every row already in the table.
                     vlngFLG = JISYFDW2.GetLength(1)
                     ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + vntLEN01)
+                    wKEEP = vlngFLG
                 End If
             End If
 
@@ -300,6 +311,11 @@ Partial Public Class FPDCLASSjH30
                 Return False
             End If
         Catch ex As Exception
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             Return False
         Finally
 
@@ -312,6 +328,7 @@ Partial Public Class FPDCLASSjH30
     ''' </summary>
     Public Function DJIY0603203(ByVal gFILE As String) As Boolean
         Dim JS_flg As Boolean = False
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
 
             If System.IO.File.Exists(gFILE) = False Then
@@ -351,12 +368,14 @@ Partial Public Class FPDCLASSjH30
             Else
                 If JISYFDW2 Is Nothing Then
                     ReDim JISYFDW2(200, vntLEN01 - 1)
+                    wKEEP = -1
                     vlngFLG = 0
                 Else
                     ' Read the existing row count before resizing; new 03 rows are placed after
                     ' every row already in the table.
                     vlngFLG = JISYFDW2.GetLength(1)
                     ReDim Preserve JISYFDW2(200, JISYFDW2.GetLength(1) - 1 + vntLEN01)
+                    wKEEP = vlngFLG
                 End If
             End If
 
@@ -429,6 +448,11 @@ Partial Public Class FPDCLASSjH30
                 Return False
             End If
         Catch ex As Exception
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             Return False
         Finally
 

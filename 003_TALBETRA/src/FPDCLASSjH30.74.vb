@@ -5,6 +5,7 @@ Partial Public Class FPDCLASSjH30
     ''' </summary>
     Public Function DJIY0603204(ByVal gFILE As String) As Boolean
         DJIY0603204 = False
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
 
             If System.IO.File.Exists(gFILE) = False Then
@@ -51,12 +52,14 @@ Partial Public Class FPDCLASSjH30
 
             If JISYFDW2 Is Nothing Then
                 ReDim JISYFDW2(200, YOYAKU_DATA_CNT - 1)
+                wKEEP = -1
                 YFDWMAX = 0
             Else
                 ' This is the append path. With 5 rows already held and 3 new ones, the upper
                 ' bound becomes 7 and the new rows fill slots 5 to 7.
                 YFDWMAX = JISYFDW2.GetLength(1)
                 ReDim Preserve JISYFDW2(200, YFDWMAX - 1 + YOYAKU_DATA_CNT)
+                wKEEP = YFDWMAX
             End If
 
             For i As Integer = 0 To SAGYO_DATA.Length - 1
@@ -127,7 +130,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW2(49, YFDWNOW + YFDWMAX) = SAGYO_DATA_LINE.Substring(622, 11).TrimEnd
                     JISYFDW2(50, YFDWNOW + YFDWMAX) = SAGYO_DATA_LINE.Substring(633, 13).TrimEnd
                     ' The last field ends at character 657. A shorter "04" line throws and returns
-                    ' False, keeping the rows already written and the grown array.
+                    ' False, and the table is put back as it was before the call.
                     JISYFDW2(51, YFDWNOW + YFDWMAX) = SAGYO_DATA_LINE.Substring(646, 11).TrimEnd
 
                 End If
@@ -140,6 +143,11 @@ Partial Public Class FPDCLASSjH30
             End If
 
         Catch ex As Exception
+            If wKEEP = -1 Then
+                JISYFDW2 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISYFDW2(200, wKEEP - 1)
+            End If
             DJIY0603204 = False
         Finally
         End Try

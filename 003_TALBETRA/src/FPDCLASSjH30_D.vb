@@ -10,6 +10,7 @@ Partial Public Class FPDCLASSjH30
     ''' </summary>
     Public Function DJIK04041(gFILE As String) As Boolean
         DJIK04041 = False
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             If System.IO.File.Exists(gFILE) = False Then
                 DJIK04041 = False
@@ -48,12 +49,14 @@ Partial Public Class FPDCLASSjH30
 
             If JISK04W1 Is Nothing Then
                 ReDim JISK04W1(200, maxGyou - 1)
+                wKEEP = -1
                 offset = 0
             Else
                 ' On a repeated call, new rows start after the existing ones, so two loads of the
                 ' same file give duplicate rows.
                 offset = JISK04W1.GetLength(1)
                 ReDim Preserve JISK04W1(200, JISK04W1.GetLength(1) - 1 + maxGyou)
+                wKEEP = offset
             End If
 
             For i = 0 To line.Length - 1
@@ -127,6 +130,11 @@ Partial Public Class FPDCLASSjH30
             End If
             Exit Function
         Catch ex As Exception
+            If wKEEP = -1 Then
+                JISK04W1 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISK04W1(200, wKEEP - 1)
+            End If
             DJIK04041 = False
         Finally
         End Try

@@ -369,6 +369,7 @@ Partial Public Class FPDCLASSjH30
         Dim 空行カウント As Integer  '○空行でない行のカウント
         Dim sr As StreamReader
 
+        Dim wKEEP As Integer = -2 ' -2 untouched, -1 created here, else the row count before this call
         Try
             If File.Exists(gFILE) = False Then
                 DJIK0405B1 = False
@@ -397,6 +398,7 @@ Partial Public Class FPDCLASSjH30
             End If
             If JISK042BW1 Is Nothing Then
                 ReDim JISK042BW1(200, 空行カウント - 1)
+                wKEEP = -1
                 MAX_COL = 0
             Else
                 MAX_COL = JISK042BW1.GetLength(1)
@@ -404,6 +406,7 @@ Partial Public Class FPDCLASSjH30
                 ' at 0–200. New records are appended after the MAX_COL existing ones. For example,
                 ' 10 loaded records and 5 new lines give record indexes 10–14.
                 ReDim Preserve JISK042BW1(200, JISK042BW1.GetLength(1) - 1 + 空行カウント)
+                wKEEP = MAX_COL
             End If
             ' Empty lines are skipped, as in the count, including the one a trailing CrLf leaves.
             For ii As Integer = 0 To strLINE.Length - 1
@@ -444,8 +447,8 @@ Partial Public Class FPDCLASSjH30
                 JISK042BW1(26, RECCNT + MAX_COL) = strDATA.Substring(269, 13).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") '＊J0092
                 JISK042BW1(27, RECCNT + MAX_COL) = strDATA.Substring(282, 13).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") '＊J0101
                 ' Each line needs at least 308 characters, since the last field starts at 295 and
-                ' is 13 long. A shorter line throws, and the Catch returns False. The earlier
-                ' lines of this file stay stored, and the array stays enlarged.
+                ' is 13 long. A shorter line throws, and the Catch returns False and puts the
+                ' array back as it was before the call.
                 JISK042BW1(28, RECCNT + MAX_COL) = strDATA.Substring(295, 13).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") '＊J0102
             Next ii
 
@@ -455,6 +458,11 @@ Partial Public Class FPDCLASSjH30
                 DJIK0405B1 = True
             End If
         Catch ex As Exception
+            If wKEEP = -1 Then
+                JISK042BW1 = Nothing
+            ElseIf wKEEP >= 0 Then
+                ReDim Preserve JISK042BW1(200, wKEEP - 1)
+            End If
             DJIK0405B1 = False
         Finally
         End Try
