@@ -210,4 +210,36 @@ Public Class FdRuleTests
         End Try
     End Sub
 
+    ''' <summary>様式（DJOY070221F04）：JISY08KF721 の DIV 18 の行も JISY08KF722 の行もない保険者も、金額を 0 として書き出す（TCD 68）</summary>
+    <Fact>
+    Public Sub 様式JISY08KF722の行がなくても0で書き出す()
+        For Each t As String In {"保険者マスタ", "報告マスタ", "JISY08KF721", "JISY08KF722"}
+            TestDb.Exec("DELETE FROM " & t & " WHERE TCD = 68 AND HCD = 104")
+        Next
+        TestDb.Exec("INSERT INTO 保険者マスタ (TCD, HCD, HNM, TNM, DIV) VALUES (68, 104, ?, ?, 1)", "テスト市", "テスト県")
+        TestDb.Exec("INSERT INTO 報告マスタ (TCD, HCD, J_FPD) VALUES (68, 104, 1)")
+        TestDb.Exec("INSERT INTO JISY08KF721 (NENDO, TCD, HCD, DIV, KBN, J0001) VALUES ('2022/04/01', 68, 104, 17, '7221', '12345')")
+        Dim fd As New FPDCLASSjH30
+        fd.Open("kokuho")
+        Try
+            Assert.True(fd.DJOY070221F04("2022/04/01", "2022/04/01", "7221", "68", "104"))
+            Assert.Equal({"0000000000000", "0000000000000"}, {fd.JISYFDW(86, fd.OUTCNT), fd.JISYFDW(95, fd.OUTCNT)})
+        Finally
+            fd.Close()
+        End Try
+    End Sub
+
+    ''' <summary>検査値の読込（DJIY06011Z01）：途中の行が短くて読めなければ False を返し、表はその読込の前の行数に戻る</summary>
+    <Fact>
+    Public Sub 読めない行のある読込は表を前の行数に戻す()
+        Dim good As String = Path.GetTempFileName(), bad As String = Path.GetTempFileName()
+        File.WriteAllText(good, New String("1"c, 567) & vbCrLf, SJIS)
+        File.WriteAllText(bad, New String("2"c, 567) & vbCrLf & "22" & vbCrLf, SJIS)
+        Dim fd As New FPDCLASSjH30
+        Assert.True(fd.DJIY06011Z01(good))
+        Assert.False(fd.DJIY06011Z01(bad))
+        Assert.Equal(1, fd.JISYFDW2.GetLength(1))
+        Assert.Equal("11", fd.JISYFDW2(0, 0))
+    End Sub
+
 End Class
