@@ -122,8 +122,9 @@ Partial Public Class FPDCLASSjH30
                     If dbReader2 IsNot Nothing Then dbReader2.Dispose()
                     dbReader2 = dbj.ExecuteSql2(strSQLhs)
 
-                    ' Every element starts as Nothing. It keeps its start value when the query returns no
-                    ' row or the column is null, and only indexes 0 to 9 are filled.
+                    ' Amount elements start as "0" and the others as Nothing. Each keeps its start
+                    ' value when the query returns no row or the column is null, and only indexes
+                    ' 0 to 9 are filled.
                     Dim 前期及び繰上償還以外(10) As String
                     For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9}
                         前期及び繰上償還以外(k) = "0"

@@ -165,7 +165,7 @@ Partial Public Class FPDCLASSjH30
 					SQLcmd1 = SQLcmd1 & ",t6.J0019 As t6_J0019"
 
 					' These are inner joins, so if any one of the six sections is missing no row
-					' comes back. Every AL slot then stays Nothing.
+					' comes back. Every AL slot then keeps its start value.
 					SQLcmd1 = SQLcmd1 & " FROM JISY08KF731 As t1,JISY08KF731 As t2,JISY08KF731 As t3,JISY08KF731 As t4,JISY08KF731 As t5,JISY08KF731 As t6"
 					SQLcmd1 = SQLcmd1 & " WHERE t1.NENDO = t2.NENDO"
 					SQLcmd1 = SQLcmd1 & " AND t1.TCD   = t2.TCD"
@@ -528,8 +528,8 @@ Partial Public Class FPDCLASSjH30
 					' Section 1 uses 86 to 94, section 4 uses 113 to 121, and section 6 uses 131
 					' to 139. Fields 77 to 85 are the summary.
 					JISYFDW(48, OUTCNT) = If(LenB(wJ00011) < 10, wJ00011 & New String(" ", 10 - LenB(wJ00011)), wJ00011)
-					' A detail value that is Nothing, because it was NULL or its section row was
-					' missing, cannot be parsed here. The resulting exception ends the whole run.
+					' A detail value that was NULL, or whose section row was missing, is still "0"
+					' here and is written as zero.
 					JISYFDW(86, OUTCNT) = If(wJ00111 >= 0, "0" & Math.Abs(Decimal.Parse(wJ00111)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(wJ00111)).ToString("000000000000"))
 					JISYFDW(87, OUTCNT) = If(wJ00121 >= 0, "0" & Math.Abs(Decimal.Parse(wJ00121)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(wJ00121)).ToString("000000000000"))
 					JISYFDW(88, OUTCNT) = If(wJ00131 >= 0, "0" & Math.Abs(Decimal.Parse(wJ00131)).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(wJ00131)).ToString("000000000000"))

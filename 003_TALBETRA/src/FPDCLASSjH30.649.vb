@@ -134,7 +134,7 @@ Partial Public Class FPDCLASSjH30
                     If datardr2 IsNot Nothing Then datardr2.Dispose()
                     datardr2 = dbj.ExecuteSql2(strSELECT)
 
-                    ' When the child query returns no rows, the teikei slots stay Nothing.
+                    ' When the child query returns no rows, the teikei slots keep their start values.
                     If datardr2.HasRows AndAlso datardr2.Read() Then
                         If Not IsDBNull(datardr2.Item("t1_J0001")) Then teikei1(0) = datardr2.Item("t1_J0001")
                         If Not IsDBNull(datardr2.Item("t1_J0011")) Then teikei1(1) = datardr2.Item("t1_J0011")

@@ -735,7 +735,8 @@ Partial Public Class FPDCLASSjH30
 
             End If
 
-            ' Close flushes the buffered output. It runs only on the success path.
+            ' Close flushes the buffered output on the success path. On an error, Finally disposes
+            ' the writer.
             Outf.Close()  '処理の終わりで必ず呼んでください。
 
         Catch ex As Exception

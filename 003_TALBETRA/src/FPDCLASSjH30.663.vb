@@ -197,7 +197,7 @@ Partial Public Class FPDCLASSjH30
                     If myReader2 IsNot Nothing Then myReader2.Dispose()
                     myReader2 = dbj.ExecuteSql2(mySql)
 
-                    ' Eight slots, of which 0 to 6 are used, with the same Nothing rule as cy.
+                    ' Eight slots, of which 0 to 6 are used, with the same start-value rule as cy.
                     Dim cx(7) As String
                     For k As Integer = 0 To 6
                         cx(k) = "0"

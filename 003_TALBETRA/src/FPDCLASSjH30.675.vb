@@ -183,7 +183,7 @@ Partial Public Class FPDCLASSjH30
                     RS1 = CType(dbj.ExecuteSql2(SQL1), OdbcDataReader)
 
                     ' This array holds eight slots, but only 0 to 6 are used. The rule about
-                    ' Nothing and parsing from the income array applies here too.
+                    ' start values and parsing from the income array applies here too.
                     Dim wDATA2(7) As String '支出
                     For k As Integer = 0 To 6
                         wDATA2(k) = "0"

@@ -30,8 +30,8 @@ Partial Public Class FPDCLASSjH30
             Dim cnt As Integer = -1
 
             sr.Close()
-            ' A file ending in CRLF yields a final empty element. The count skips it and the fill
-            ' loop stops at it.
+            ' A file ending in CRLF yields a final empty element. The count and the fill loop
+            ' both skip it.
             rStr = Split(text, vbCrLf)
 
             Dim intALLCNT As Integer = 0
