@@ -221,7 +221,7 @@ Partial Public Class FPDCLASSjH30
                     ' 保険者名
                     JISYFDW(6, OUTCNT) = Space(84)
                     'データ項目情報
-                    JISYFDW(47, OUTCNT) = If(LenB(CStr(tb1("tb1_J0001"))) < 10, tb1("tb1_J0001") & Space(10 - LenB(CStr(tb1("tb1_J0001")))), tb1("tb1_J0001"))     ' 所属長名
+                    JISYFDW(47, OUTCNT) = If(LenB(tb1("tb1_J0001")) < 10, tb1("tb1_J0001") & Space(10 - LenB(tb1("tb1_J0001"))), tb1("tb1_J0001"))     ' 所属長名
                     ' Each amount becomes 13 characters: "0" for zero or more, "-" for less than
                     ' zero, then the absolute value zero-padded to 12 digits. For example 1234
                     ' gives "0000000001234" and -1234 gives "-000000001234". Fractions are rounded
