@@ -267,7 +267,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
                     ''データフィールド 1
                     'K0001 保険者台帳1(1K0001)
-                    JISYFDW(47, OUTCNT) = If(LenB(CStr(OdrSql.Item("tb1_J0001"))) < 10, OdrSql.Item("tb1_J0001") & New String(" "c, 10 - LenB(CStr(OdrSql.Item("tb1_J0001")))), OdrSql.Item("tb1_J0001"))
+                    JISYFDW(47, OUTCNT) = If(LenB(OdrSql.Item("tb1_J0001")) < 10, OdrSql.Item("tb1_J0001") & New String(" "c, 10 - LenB(OdrSql.Item("tb1_J0001"))), OdrSql.Item("tb1_J0001"))
                     'K0011 保険者台帳1(1K0011)
                     JISYFDW(77, OUTCNT) = If(OdrSql.Item("tb1_J0011") >= 0, "0" & Math.Abs(Decimal.Parse(CStr(OdrSql.Item("tb1_J0011")))).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(CStr(OdrSql.Item("tb1_J0011")))).ToString("000000000000"))
                     'K0012 保険者台帳1(1K0012)

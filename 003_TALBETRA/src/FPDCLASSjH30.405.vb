@@ -365,7 +365,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(6, OUTCNT) = Space(84) '7		AN(84)	空白とする
 
                     '【項目（欄）名】事業量総括情報
-                    JISYFDW(47, OUTCNT) = If(LenB(CStr(rs("tb1_J0001"))) < 10, rs("tb1_J0001") & Space(10 - LenB(CStr(rs("tb1_J0001")))), rs("tb1_J0001")) 'MOD H30.01 保険者名称
+                    JISYFDW(47, OUTCNT) = If(LenB(rs("tb1_J0001")) < 10, rs("tb1_J0001") & Space(10 - LenB(rs("tb1_J0001"))), rs("tb1_J0001")) 'MOD H30.01 保険者名称
                     ' Each numeric field is 13 characters: "0" for zero or positive, "-" for
                     ' negative, then the absolute value padded to 12 digits. For example, 1234
                     ' gives "0000000001234" and -56 gives "-000000000056". The format does not cut

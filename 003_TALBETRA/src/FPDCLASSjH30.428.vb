@@ -234,7 +234,7 @@ Partial Public Class FPDCLASSjH30
                     ' J0001 is padded on the right with spaces until LenB reaches 10. A value
                     ' whose LenB is already 10 or more is kept whole, not cut. Field 47 holds the
                     ' main row's value, and fields 48 to 53 hold divisions 1 to 6.
-                    JISYFDW(47, OUTCNT) = If(modString.LenB(CStr(reader("tb1_J0001"))) < 10, reader("tb1_J0001") & New String(" "c, 10 - modString.LenB(CStr(reader("tb1_J0001")))), reader("tb1_J0001"))
+                    JISYFDW(47, OUTCNT) = If(modString.LenB(reader("tb1_J0001")) < 10, reader("tb1_J0001") & New String(" "c, 10 - modString.LenB(reader("tb1_J0001"))), reader("tb1_J0001"))
                     ' Each numeric field is 13 characters: "0" for zero or positive values, "-"
                     ' for negative ones, then the absolute value padded to 12 digits. For example,
                     ' 1234 becomes "0000000001234" and -56 becomes "-000000000056". A value with

@@ -145,7 +145,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' Pads J0001 with spaces to 10 as measured by LenB. For example, "ABC" gets 7
                     ' spaces. Values of 10 or more are passed through unchanged.
-                    JISYFDW(47, OUTCNT) = If(LenB(CStr(odrF("tb1_J0001"))) < 10, odrF("tb1_J0001") & Space(10 - LenB(CStr(odrF("tb1_J0001")))), odrF("tb1_J0001"))
+                    JISYFDW(47, OUTCNT) = If(LenB(odrF("tb1_J0001")) < 10, odrF("tb1_J0001") & Space(10 - LenB(odrF("tb1_J0001"))), odrF("tb1_J0001"))
                     ' Each amount becomes a 13-character field: a sign character ("0" or "-") and
                     ' then 12 digits. For example, -1234 gives "-000000001234" and 1234 gives
                     ' "0000000001234". The format has no decimal places, so any fraction is

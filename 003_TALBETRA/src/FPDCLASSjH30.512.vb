@@ -192,7 +192,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & OdrINP("tb1_HCD") & " and TCD=" & OdrINP("tb1_TCD"))).ToString("0") 'DB登録情報
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
-                    JISYFDW(47, OUTCNT) = If(modString.LenB(CStr(OdrINP("tb1_J0001"))) < 10, OdrINP("tb1_J0001") & New String(" "c, 10 - modString.LenB(CStr(OdrINP("tb1_J0001")))), OdrINP("tb1_J0001"))
+                    JISYFDW(47, OUTCNT) = If(modString.LenB(OdrINP("tb1_J0001")) < 10, OdrINP("tb1_J0001") & New String(" "c, 10 - modString.LenB(OdrINP("tb1_J0001"))), OdrINP("tb1_J0001"))
                     JISYFDW(77, OUTCNT) = If(OdrINP("tb1_J0011") >= 0, "0" & Math.Abs(Decimal.Parse(OdrINP("tb1_J0011"))).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(OdrINP("tb1_J0011"))).ToString("000000000000"))
                     JISYFDW(78, OUTCNT) = If(OdrINP("tb1_J0012") >= 0, "0" & Math.Abs(Decimal.Parse(OdrINP("tb1_J0012"))).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(OdrINP("tb1_J0012"))).ToString("000000000000"))
                     JISYFDW(79, OUTCNT) = If(OdrINP("tb1_J0013") >= 0, "0" & Math.Abs(Decimal.Parse(OdrINP("tb1_J0013"))).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(OdrINP("tb1_J0013"))).ToString("000000000000"))

@@ -218,7 +218,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)                     '空白
                     ' Pads with spaces up to 10 as measured by LenB. Longer names are kept whole,
                     ' not cut.
-                    JISYFDW(47, OUTCNT) = If(LenB(CStr(READDR1("tb1_J0001"))) < 10, READDR1("tb1_J0001") & New String(" "c, 10 - LenB(CStr(READDR1("tb1_J0001")))), READDR1("tb1_J0001"))                '機関名称
+                    JISYFDW(47, OUTCNT) = If(LenB(READDR1("tb1_J0001")) < 10, READDR1("tb1_J0001") & New String(" "c, 10 - LenB(READDR1("tb1_J0001"))), READDR1("tb1_J0001"))                '機関名称
                     ' Signed 13-character field: a "0" sign position for zero or more, otherwise
                     ' "-", then 12 zero-padded digits of the absolute value. For example, 45
                     ' becomes "0000000000045" and -45 becomes "-000000000045". Values beyond 12

@@ -173,7 +173,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
                     ' Pads to width 10 as measured by LenB. Values already 10 or longer pass
                     ' through untruncated.
-                    JISYFDW(47, OUTCNT) = If(LenB(CStr(sdr("tb1_J0001"))) < 10, sdr("tb1_J0001") & New String(" "c, 10 - LenB(CStr(sdr("tb1_J0001")))), sdr("tb1_J0001"))
+                    JISYFDW(47, OUTCNT) = If(LenB(sdr("tb1_J0001")) < 10, sdr("tb1_J0001") & New String(" "c, 10 - LenB(sdr("tb1_J0001"))), sdr("tb1_J0001"))
                     ' Signed 13-character field: "0" for zero or positive, "-" for negative, then
                     ' 12 zero-padded digits of the absolute value. For example, -1234 becomes
                     ' "-000000001234" and 5678 becomes "0000000005678".

@@ -338,8 +338,8 @@ Partial Public Class FPDCLASSjH30
                     ' ｍｅｉｓａｉ
 
                     ' 科目コード
-                    JISYFDW(47, OUTCNT) = CStr(If(modString.LenB(CStr(RS("tb1_J0001"))) < 10,
-                                                  RS("tb1_J0001") & Space(10 - modString.LenB(CStr(RS("tb1_J0001")))),
+                    JISYFDW(47, OUTCNT) = CStr(If(modString.LenB(RS("tb1_J0001")) < 10,
+                                                  RS("tb1_J0001") & Space(10 - modString.LenB(RS("tb1_J0001"))),
                                                   RS("tb1_J0001")))
 
                     JISYFDW(77, OUTCNT) = If(RS("tb1_J0011") >= 0,

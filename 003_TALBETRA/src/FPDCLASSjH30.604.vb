@@ -238,7 +238,7 @@ Partial Public Class FPDCLASSjH30
                     ' this field is one character only for values 0 to 9.
                     JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & objcmd.Item("tb1_HCD") & " and TCD=" & objcmd.Item("tb1_TCD"))).ToString("0") '6
                     JISYFDW(6, OUTCNT) = Space(84) '7
-                    JISYFDW(47, OUTCNT) = If(LenB(objcmd.Item("tb1_J0001")) < 10, objcmd.Item("tb1_J0001") & Space(10 - LenB(CStr(objcmd.Item("tb1_J0001")))), objcmd.Item("tb1_J0001")) '48
+                    JISYFDW(47, OUTCNT) = If(LenB(objcmd.Item("tb1_J0001")) < 10, objcmd.Item("tb1_J0001") & Space(10 - LenB(objcmd.Item("tb1_J0001"))), objcmd.Item("tb1_J0001")) '48
                     ' Each numeric field is 13 characters: a sign character ("0" for zero and up,
                     ' "-" below zero), then the absolute value in 12 digits. For example, 1234
                     ' becomes "0000000001234" and -56 becomes "-000000000056". Decimal formatting

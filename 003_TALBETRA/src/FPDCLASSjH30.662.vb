@@ -326,7 +326,7 @@ Partial Public Class FPDCLASSjH30
                     ' summary ID goes to 47, and detail n's ID goes to 47+n.
                     JISYFDW(06, OUTCNT) = New String(" ", 84) '予備
                     '前期高齢(FPD)介護情報（国保連へ提出する総括票）
-                    JISYFDW(47, OUTCNT) = If(modString.LenB(rs("tb1_J0001")) < 10, rs("tb1_J0001") & New String(" ", 10 - modString.LenB(CStr(rs("tb1_J0001")))), rs("tb1_J0001"))
+                    JISYFDW(47, OUTCNT) = If(modString.LenB(rs("tb1_J0001")) < 10, rs("tb1_J0001") & New String(" ", 10 - modString.LenB(rs("tb1_J0001"))), rs("tb1_J0001"))
                     ' Each number becomes a 13-character field: a sign character ("0" for zero or
                     ' positive, "-" for negative) followed by the absolute value as 12 zero-padded
                     ' digits. For example, 1234 becomes "0000000001234" and −56 becomes

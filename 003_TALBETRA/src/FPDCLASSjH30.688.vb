@@ -222,7 +222,7 @@ Partial Public Class FPDCLASSjH30
 
 
                     'Update 2016/08/23
-                    JISYFDW(47, OUTCNT) = If(LenB(CStr(readFH("tb1_J0001"))) < 10, readFH("tb1_J0001") & New String(Chr(32), 10 - LenB(CStr(readFH("tb1_J0001")))), readFH("tb1_J0001"))  'State ID
+                    JISYFDW(47, OUTCNT) = If(LenB(readFH("tb1_J0001")) < 10, readFH("tb1_J0001") & New String(Chr(32), 10 - LenB(readFH("tb1_J0001"))), readFH("tb1_J0001"))  'State ID
                     ' Signed fields are 13 characters: "0" or "-", then the absolute value padded
                     ' to 12 digits. For example, 1234 becomes "0000000001234" and -56 becomes
                     ' "-000000000056". A fractional part is rounded away. A magnitude of 10^12 or

@@ -370,7 +370,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' Pads to 10 by the LenB measure. A value already 10 or longer is kept whole,
                     ' not cut.
-                    JISYFDW(47, OUTCNT) = If(LenB(CStr(OdrData1("tb1_J0001"))) < 10, OdrData1("tb1_J0001") & New String(" ", 10 - LenB(OdrData1("tb1_J0001"))), OdrData1("tb1_J0001"))
+                    JISYFDW(47, OUTCNT) = If(LenB(OdrData1("tb1_J0001")) < 10, OdrData1("tb1_J0001") & New String(" ", 10 - LenB(OdrData1("tb1_J0001"))), OdrData1("tb1_J0001"))
                     JISYFDW(77, OUTCNT) = If(OdrData1("tb1_J0011") >= 0, "0" & Math.Abs(Decimal.Parse(CStr(OdrData1("tb1_J0011")))).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(CStr(OdrData1("tb1_J0011")))).ToString("000000000000"))
                     JISYFDW(78, OUTCNT) = If(OdrData1("tb1_J0012") >= 0, "0" & Math.Abs(Decimal.Parse(CStr(OdrData1("tb1_J0012")))).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(CStr(OdrData1("tb1_J0012")))).ToString("000000000000"))
                     JISYFDW(79, OUTCNT) = If(OdrData1("tb1_J0013") >= 0, "0" & Math.Abs(Decimal.Parse(CStr(OdrData1("tb1_J0013")))).ToString("000000000000"), "-" & Math.Abs(Decimal.Parse(CStr(OdrData1("tb1_J0013")))).ToString("000000000000"))
