@@ -181,7 +181,7 @@ Partial Public Class FPDCLASSjH30
 
             ' The writer overwrites any existing file at gPATH. OUTCNT is reset here so that the
             ' check in Finally reflects only rows written by this call.
-            pStreamWriter = New System.IO.StreamWriter(gPATH, False, sjisEnc) : OUTCNT = 0
+            OUTCNT = 0 : pStreamWriter = New System.IO.StreamWriter(gPATH, False, sjisEnc)
 
             tdbReader = dbj.ExecuteSql2(SQL)
 
