@@ -111,10 +111,11 @@ Partial Public Class FPDCLASSjH30
 
                     ' The array has 55 slots, 0 to 54. Only 0 to 53 are filled, nine per category.
                     Dim TENTABLE(54) As String
+                    For k0 As Integer = 0 To 53
+                        If k0 Mod 9 <> 0 Then TENTABLE(k0) = "0"
+                    Next
 
-                    ' Without a row, or for a column that is DB null, the slot stays Nothing. The
-                    ' numeric formatting below then throws, and the whole call fails through the
-                    ' Catch.
+                    ' Without a row, or for a column that is DB null, an amount slot keeps "0".
                     If ReadData2.Read() Then
                         ' Slot = (category - 1) * 9 + column position, in the order J0001, J0011,
                         ' J0012, J0013, J0014, J0015, J0017, J0018, J0019. For example t3_J0011
