@@ -92,7 +92,7 @@ Partial Public Class FPDCLASSjH30
                     If dbReader2 IsNot Nothing Then dbReader2.Dispose()
                     dbReader2 = dbj.ExecuteSql2(hsql)
                     ' Only slots 0 to 8 are used. A missing row or a NULL column leaves its slot
-                    ' as Nothing.
+                    ' at its start value ("0" for an amount).
                     Dim AA(9) As String
                     For Each k As Integer In {1, 2, 3, 4, 5, 7, 8}
                         AA(k) = "0"

@@ -75,8 +75,8 @@ Partial Public Class FPDCLASSjH30
                     strSql2 = strSql2 & " AND t1.DIV=1+8"
                     If dbreader2 IsNot Nothing Then dbreader2.Dispose()
                     dbreader2 = dbj.ExecuteSql2(strSql2)
-                    ' Slots 0 to 9 follow the column order and slot 10 is unused. A slot stays
-                    ' Nothing when no row comes back or its column is NULL.
+                    ' Slots 0 to 9 follow the column order and slot 10 is unused. A slot keeps its
+                    ' start value ("0" for an amount) when no row comes back or its column is NULL.
                     Dim J01_1(10) As String
                     For Each k As Integer In {1, 2, 3, 4, 5, 6, 8, 9}
                         J01_1(k) = "0"

@@ -148,8 +148,8 @@ Partial Public Class FPDCLASSjH30
                 JISYFDW2(76, ix2 + iX1) = WORK0.Substring(943, 13).TrimEnd()
                 JISYFDW2(77, ix2 + iX1) = WORK0.Substring(956, 13).TrimEnd()
             Next
-            ' True only when at least one row was parsed. An empty first line leaves ix2 at -1, so
-            ' this returns False even though rows were reserved.
+            ' True only when at least one row was parsed. Blank lines are skipped, so every row
+            ' reserved for the iL counted lines is filled.
             If ix2 >= 0 Then
                 DJIY06031Z01 = True
             End If

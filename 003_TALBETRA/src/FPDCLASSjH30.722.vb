@@ -159,7 +159,7 @@ Partial Public Class FPDCLASSjH30
 
 
                     ' x(0) to x(6) follow the select order J3501 to J3509. A missing JISY09F12 row
-                    ' leaves all of them Nothing.
+                    ' leaves all of them at "0".
                     Dim zJ更正前の会計年度任用職員制度施行前からの引当金繰入額 As String = x(0)
                     Dim zJ更正前の再任用短時間勤務職員採用時からの引当金繰入額 As String = x(1)
                     Dim zJ更正前のそれ以外の条例職員引当金繰入額 As String = x(2)

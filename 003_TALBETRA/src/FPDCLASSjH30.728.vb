@@ -376,7 +376,7 @@ Partial Public Class FPDCLASSjH30
                     End If
 
                     ' Field 140 is J0151 of JISY09F22 multiplied by 100000000 before formatting,
-                    ' so 1.5 becomes "0000150000000". CDbl turns a Nothing string into 0. A
+                    ' so 1.5 becomes "0000150000000". cs1(0) starts at "0". A
                     ' missing JISY09F22 row or a NULL J0151 therefore yields "0000000000000"
                     ' rather than an error.
                     Dim w151X As String = cs1(0)

@@ -75,7 +75,7 @@ Partial Public Class FPDCLASSjH30
 
             '順次レコードの読み込み
             For iRecord = 0 To vntRecord.Length - 1
-                'データが無くなったら終わり
+                '空行は読み飛ばす
                 If vntRecord(iRecord) = "" Then Continue For
 
                 ' Empty lines are skipped, including the one a final CRLF leaves.
@@ -240,7 +240,7 @@ Partial Public Class FPDCLASSjH30
 
             '順次レコードの読み込み
             For iRecord = 0 To vntRecord.Length - 1
-                'データが無くなったら終わり
+                '空行は読み飛ばす
                 If vntRecord(iRecord) = "" Then Continue For
 
                 strRecord = vntRecord(iRecord)
@@ -381,7 +381,7 @@ Partial Public Class FPDCLASSjH30
 
             '順次レコードの読み込み
             For iRecord = 0 To vntRecord.Length - 1
-                'データが無くなったら終わり
+                '空行は読み飛ばす
                 If vntRecord(iRecord) = "" Then Continue For
 
                 strRecord = vntRecord(iRecord)

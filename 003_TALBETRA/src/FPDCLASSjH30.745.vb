@@ -425,9 +425,8 @@ Partial Public Class FPDCLASSjH30
                      & "t1.HCD=" & dc("tb1_HCD")
 
                     ' JISY09F22A is looked up on the same year, prefecture and insurer, with no
-                    ' DIV filter. When there is no row or J0151 is NULL, 合計 stays Nothing. The
-                    ' multiplication that builds field 140 treats Nothing as 0, so that field
-                    ' becomes "0000000000000".
+                    ' DIV filter. When there is no row or J0151 is NULL, 合計 keeps its start
+                    ' value "0", so field 140 becomes "0000000000000".
                     If dc3 IsNot Nothing Then dc3.Dispose()
                     dc3 = dbj.ExecuteSql2(strWHERE)
 

@@ -117,7 +117,7 @@ Partial Public Class FPDCLASSjH30
                     strSQLKIHONCK &= " FROM JISY09F21A As t1,JISY09F21A As t2,JISY09F21A As t3,JISY09F21A As t4,JISY09F21A As t5,JISY09F21A As t6"
                     ' The six aliases are joined on the base record's NENDO, TCD and HCD. If any
                     ' one of DIV 29 to 34 is missing for that key, the join yields no row at all.
-                    ' Then HasRows is False and every slot of kihonckarr stays Nothing. The year
+                    ' Then HasRows is False and every kihonckarr slot keeps its start value. The year
                     ' is sent back as a "yyyy/MM/dd" literal taken from dtNenndo, so the match
                     ' depends on NENDO accepting that text form.
                     strSQLKIHONCK &= " WHERE t1.NENDO = t2.NENDO AND t1.TCD   = t2.TCD AND t1.HCD   = t2.HCD AND t1.NENDO = t3.NENDO AND t1.TCD   = t3.TCD AND t1.HCD   = t3.HCD AND t1.NENDO = t4.NENDO AND t1.TCD   = t4.TCD AND t1.HCD   = t4.HCD AND t1.NENDO = t5.NENDO AND t1.TCD   = t5.TCD AND t1.HCD   = t5.HCD AND t1.NENDO = t6.NENDO AND t1.TCD   = t6.TCD AND t1.HCD   = t6.HCD AND " _

@@ -284,7 +284,7 @@ Partial Public Class FPDCLASSjH30
 
         Catch ex As Exception
 
-            ' Sw1 is closed only on the normal path.
+            ' Sw1 is closed on the normal path; Finally disposes it on every path.
             Throw New Exception("DJOY08032F09 " & ex.Message, ex)
         Finally
             If Sw1 IsNot Nothing Then Sw1.Dispose()

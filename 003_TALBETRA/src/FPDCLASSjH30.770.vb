@@ -496,7 +496,7 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             ' Any failure, including a conversion error while formatting, is rethrown with the
             ' method name prefixed and the original kept as the inner exception. The first reader
-            ' is disposed in Finally either way.
+            ' is disposed in Finally either way, as is the per-row reader.
             Throw New Exception("DJOY0804F01 " & ex.Message, ex)
         Finally
             If tebsuRrs2 IsNot Nothing Then tebsuRrs2.Dispose()
