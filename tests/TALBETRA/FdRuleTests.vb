@@ -229,6 +229,25 @@ Public Class FdRuleTests
         End Try
     End Sub
 
+    ''' <summary>様式8の1（DJOY0801F04）：JIS前 が足した所属長名（J0001）のない行も、名前を空白 10 文字として書き出す（TCD 71）</summary>
+    <Fact>
+    Public Sub 様式8の1は所属長名がなくても空白で書き出す()
+        For Each t As String In {"保険者マスタ", "報告マスタ", "JISY09F11"}
+            TestDb.Exec("DELETE FROM " & t & " WHERE TCD = 71 AND HCD = 104")
+        Next
+        TestDb.Exec("INSERT INTO 保険者マスタ (TCD, HCD, HNM, TNM, DIV) VALUES (71, 104, ?, ?, 1)", "テスト市", "テスト県")
+        TestDb.Exec("INSERT INTO 報告マスタ (TCD, HCD, J_FPD) VALUES (71, 104, 1)")
+        TestDb.Exec("INSERT INTO JISY09F11 (NENDO, TCD, HCD, DIV) VALUES ('2022/04/01', 71, 104, 23)")
+        Dim fd As New FPDCLASSjH30
+        fd.Open("kokuho")
+        Try
+            Assert.True(fd.DJOY0801F04("2022/04/01", "2022/04/01", "71", "104"))
+            Assert.Equal(Space(10), fd.JISYFDW(47, fd.OUTCNT))
+        Finally
+            fd.Close()
+        End Try
+    End Sub
+
     ''' <summary>検査値の読込（DJIY06011Z01）：途中の行が短くて読めなければ False を返し、表はその読込の前の行数に戻る</summary>
     <Fact>
     Public Sub 読めない行のある読込は表を前の行数に戻す()
