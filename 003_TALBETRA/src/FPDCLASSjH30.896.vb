@@ -429,8 +429,8 @@ Partial Public Class FPDCLASSjH30
             If fileExistsFlag = True Then
                 oWriter.Close()
             End If
-            ' With no rows the file just created is deleted. Otherwise OUTCNT is added to JISCNT,
-            ' and this happens even after an exception.
+            ' With no rows the file just created is deleted. Otherwise the row count, OUTCNT + 1,
+            ' is added to JISCNT, and this happens even after an exception.
             If OUTCNT = -1 And System.IO.File.Exists(pPATH) = True Then
                 System.IO.File.Delete(pPATH)
             Else
