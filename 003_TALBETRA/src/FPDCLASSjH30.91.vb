@@ -65,9 +65,10 @@ Partial Public Class FPDCLASSjH30
                             str = str + ",入力フラグ = "
                             If Val(JISYFDW2(2, j)) >= 1 And Val(JISYFDW2(2, j)) <= 299 Then
                                 str = str + CStr(If(gDiv = 28, Val(_14(3)), If(gDiv = 29, Val(_14(4)), If(gDiv = 30, Val(_14(5)), 0))))
-                            End If
-                            If Val(JISYFDW2(2, j)) >= 300 And Val(JISYFDW2(2, j)) <= 887 Then
+                            ElseIf Val(JISYFDW2(2, j)) >= 300 And Val(JISYFDW2(2, j)) <= 887 Then
                                 str = str + CStr(If(gDiv = 22, Val(_14(3)), If(gDiv = 23, Val(_14(4)), If(gDiv = 24, Val(_14(5)), 0))))
+                            Else
+                                str = str + "0"
                             End If
 
                             str = str + ",SEL = 0"
@@ -133,9 +134,10 @@ Partial Public Class FPDCLASSjH30
                                 str = str + ","
                                 If Val(JISYFDW2(2, j)) >= 1 And Val(JISYFDW2(2, j)) <= 299 Then
                                     str = str + CStr(If(gDiv = 28, Val(_14(3)), If(gDiv = 29, Val(_14(4)), If(gDiv = 30, Val(_14(5)), 0))))
-                                End If
-                                If Val(JISYFDW2(2, j)) >= 300 And Val(JISYFDW2(2, j)) <= 887 Then
+                                ElseIf Val(JISYFDW2(2, j)) >= 300 And Val(JISYFDW2(2, j)) <= 887 Then
                                     str = str + CStr(If(gDiv = 22, Val(_14(3)), If(gDiv = 23, Val(_14(4)), If(gDiv = 24, Val(_14(5)), 0))))
+                                Else
+                                    str = str + "0"
                                 End If
                                 str = str + "," + CStr("0")
                                 str = str + ", '" + CStr(System.DateTime.Today) + "'"
