@@ -411,8 +411,8 @@ Partial Public Class FPDCLASSjH30
 
                             ' 入力フラグ comes from the REC=13 values at indexes 6, 7 and 8. HCD 1-299
                             ' uses them for DIV 43-45, and HCD 300-887 uses them for DIV 37-39.
-                            ' Every other division in either range gets 0. The two ranges do not
-                            ' overlap, so at most one branch appends a value.
+                            ' Every other division in either range, and an HCD outside both
+                            ' ranges, gets 0.
                             sSQLs = sSQLs & ",入力フラグ = "
                             '入力フラグだけ特別・・・
                             If Val(JISYFDW2(2, i)) >= 1 And Val(JISYFDW2(2, i)) <= 299 Then
@@ -421,13 +421,14 @@ Partial Public Class FPDCLASSjH30
                                 If(wDIV = 45, Val(w処遇状況(8)),
                                 0.0
                                 )))
-                            End If
-                            If Val(JISYFDW2(2, i)) >= 300 And Val(JISYFDW2(2, i)) <= 887 Then
+                            ElseIf Val(JISYFDW2(2, i)) >= 300 And Val(JISYFDW2(2, i)) <= 887 Then
                                 sSQLs = sSQLs & If(wDIV = 37, Val(w処遇状況(6)),
                                 If(wDIV = 38, Val(w処遇状況(7)),
                                 If(wDIV = 39, Val(w処遇状況(8)),
                                 0.0
                                 )))
+                            Else
+                                sSQLs = sSQLs & "0"
                             End If
 
 
@@ -689,13 +690,14 @@ Partial Public Class FPDCLASSjH30
                                     If(wDIV = 45, Val(w処遇状況(8)),
                                     0.0
                                     )))
-                                End If
-                                If Val(JISYFDW2(2, i)) >= 300 And Val(JISYFDW2(2, i)) <= 887 Then
+                                ElseIf Val(JISYFDW2(2, i)) >= 300 And Val(JISYFDW2(2, i)) <= 887 Then
                                     sSQLs = sSQLs & If(wDIV = 37, Val(w処遇状況(6)),
                                     If(wDIV = 38, Val(w処遇状況(7)),
                                     If(wDIV = 39, Val(w処遇状況(8)),
                                     0.0
                                     )))
+                                Else
+                                    sSQLs = sSQLs & "0"
                                 End If
 
                                 ' SEL is written as 0 in both the UPDATE and the INSERT.
