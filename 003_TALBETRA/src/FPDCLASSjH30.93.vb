@@ -156,9 +156,10 @@ Partial Public Class FPDCLASSjH30
                             SQLtext &= ",入力フラグ = "
                             If Val(JISYFDW2(2, intRecCnt)) >= 1 And Val(JISYFDW2(2, intRecCnt)) <= 299 Then
                                 SQLtext &= If(div = 58, Val(tmpKHOKN(9)), If(div = 59, Val(tmpKHOKN(10)), If(div = 60, Val(tmpKHOKN(11)), 0)))
-                            End If
-                            If Val(JISYFDW2(2, intRecCnt)) >= 300 And Val(JISYFDW2(2, intRecCnt)) <= 887 Then
+                            ElseIf Val(JISYFDW2(2, intRecCnt)) >= 300 And Val(JISYFDW2(2, intRecCnt)) <= 887 Then
                                 SQLtext &= If(div = 52, Val(tmpKHOKN(9)), If(div = 53, Val(tmpKHOKN(10)), If(div = 54, Val(tmpKHOKN(11)), 0)))
+                            Else
+                                SQLtext &= "0"
                             End If
                             ' SEL is reset to 0 on every write.
                             SQLtext &= ",SEL = 0"
@@ -235,9 +236,10 @@ Partial Public Class FPDCLASSjH30
                                 SQLtext &= "," & ""
                                 If Val(JISYFDW2(2, intRecCnt)) >= 1 And Val(JISYFDW2(2, intRecCnt)) <= 299 Then
                                     SQLtext &= If(div = 58, Val(tmpKHOKN(9)), If(div = 59, Val(tmpKHOKN(10)), If(div = 60, Val(tmpKHOKN(11)), 0)))
-                                End If
-                                If Val(JISYFDW2(2, intRecCnt)) >= 300 And Val(JISYFDW2(2, intRecCnt)) <= 887 Then
+                                ElseIf Val(JISYFDW2(2, intRecCnt)) >= 300 And Val(JISYFDW2(2, intRecCnt)) <= 887 Then
                                     SQLtext &= If(div = 52, Val(tmpKHOKN(9)), If(div = 53, Val(tmpKHOKN(10)), If(div = 54, Val(tmpKHOKN(11)), 0)))
+                                Else
+                                    SQLtext &= "0"
                                 End If
                                 SQLtext &= ",0"
                                 SQLtext &= ", '" & Date.Today & "'"
