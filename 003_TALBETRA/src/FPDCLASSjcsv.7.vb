@@ -184,7 +184,7 @@ Partial Public Class FPDCLASSjcsv
                     str &= "," & Val(objDr("tb1_HCD")).ToString("000")
                     ' The insurer name is quoted only when the lookup returns text. A missing name
                     ' leaves the field empty.
-                    str &= "," & If(Refer("保険者マスタ", "HNM", "TCD=" & objDr("tb1_TCD") & " AND " & "HCD" & "=" & objDr("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & objDr("tb1_TCD") & " AND " & "HCD" & "=" & objDr("tb1_HCD")) & """", "")
+                    str &= "," & If(Refer("保険者マスタ", "HNM", "TCD=" & objDr("tb1_TCD") & " AND " & "HCD" & "=" & objDr("tb1_HCD")) <> "", """" & CStr(Refer("保険者マスタ", "HNM", "TCD=" & objDr("tb1_TCD") & " AND " & "HCD" & "=" & objDr("tb1_HCD"))).Replace("""", """""") & """", "")
                     str &= "," & objDr("tb1_J0011")
                     str &= "," & objDr("tb1_J0012")
                     str &= "," & objDr("tb1_J0013")
@@ -240,8 +240,8 @@ Partial Public Class FPDCLASSjcsv
 
                     ' Text fields are quoted only when they are non-null and non-empty. Otherwise
                     ' the field stays empty.
-                    str &= "," & If(IsDBNull(objDr("tb1_J0002")) = False AndAlso objDr("tb1_J0002").Length > 0, """" & objDr("tb1_J0002") & """", "")
-                    str &= "," & If(IsDBNull(objDr("tb1_J0003")) = False AndAlso objDr("tb1_J0003").Length > 0, """" & objDr("tb1_J0003") & """", "")
+                    str &= "," & If(IsDBNull(objDr("tb1_J0002")) = False AndAlso objDr("tb1_J0002").Length > 0, """" & CStr(objDr("tb1_J0002")).Replace("""", """""") & """", "")
+                    str &= "," & If(IsDBNull(objDr("tb1_J0003")) = False AndAlso objDr("tb1_J0003").Length > 0, """" & CStr(objDr("tb1_J0003")).Replace("""", """""") & """", "")
 
                     If IsDBNull(objDr("tb1_J0004")) = False Then
                         ' A null date writes a blank year, month and day template instead of an
@@ -251,10 +251,10 @@ Partial Public Class FPDCLASSjcsv
                         str &= ",""　　  年  月  日"""
                     End If
 
-                    str &= "," & If(IsDBNull(objDr("tb1_J0151")) = False AndAlso objDr("tb1_J0151").Length > 0, """" & objDr("tb1_J0151") & """", "")
-                    str &= "," & If(IsDBNull(objDr("tb1_J0152")) = False AndAlso objDr("tb1_J0152").Length > 0, """" & objDr("tb1_J0152") & """", "")
-                    str &= "," & If(IsDBNull(objDr("tb1_J0153")) = False AndAlso objDr("tb1_J0153").Length > 0, """" & objDr("tb1_J0153") & """", "")
-                    str &= "," & If(IsDBNull(objDr("tb1_J0154")) = False AndAlso objDr("tb1_J0154").Length > 0, """" & objDr("tb1_J0154") & """", "")
+                    str &= "," & If(IsDBNull(objDr("tb1_J0151")) = False AndAlso objDr("tb1_J0151").Length > 0, """" & CStr(objDr("tb1_J0151")).Replace("""", """""") & """", "")
+                    str &= "," & If(IsDBNull(objDr("tb1_J0152")) = False AndAlso objDr("tb1_J0152").Length > 0, """" & CStr(objDr("tb1_J0152")).Replace("""", """""") & """", "")
+                    str &= "," & If(IsDBNull(objDr("tb1_J0153")) = False AndAlso objDr("tb1_J0153").Length > 0, """" & CStr(objDr("tb1_J0153")).Replace("""", """""") & """", "")
+                    str &= "," & If(IsDBNull(objDr("tb1_J0154")) = False AndAlso objDr("tb1_J0154").Length > 0, """" & CStr(objDr("tb1_J0154")).Replace("""", """""") & """", "")
 
                     書込み.WriteLine(CNM_CUT(str))
                     ' cnt counts data rows only. It decides both the file deletion and the JISCNT
