@@ -382,9 +382,10 @@ Partial Public Class FPDCLASSjH30
                     Refer = ""
                 End If
             End If
-            Reader.Dispose()
         Catch ex As Exception
             Throw New Exception("Refer", ex)
+        Finally
+            If Reader IsNot Nothing Then Reader.Dispose()
         End Try
     End Function
     Public Function Refer2(ByVal pTable As String, ByVal pItem As String, Optional ByVal pCond As String = "") As Decimal
@@ -404,12 +405,13 @@ Partial Public Class FPDCLASSjH30
             Reader = dbj.ExecuteSql2(SqlState)
             If Reader.HasRows = True Then
                 Reader.Read()
-                Refer2 = Reader.Item(0)
+                If Not Reader.IsDBNull(0) Then Refer2 = Reader.Item(0)
             Else
             End If
-            Reader.Dispose()
         Catch ex As Exception
             Throw New Exception("Refer2 " & ex.Message, ex)
+        Finally
+            If Reader IsNot Nothing Then Reader.Dispose()
         End Try
     End Function
     Public Function GetValue(ByVal myReader As OdbcDataReader, ByVal strName As String, ByVal pNum As Boolean) As String
