@@ -79,7 +79,9 @@ Partial Public Class FPDCLASSjH30
                     If dr2 IsNot Nothing Then dr2.Dispose()
                     dr2 = dbj.ExecuteSql2(strsqlw)
                     Dim ary(7) As String
-                    ary(6) = "0"
+                    For k As Integer = 0 To 6
+                        ary(k) = "0"
+                    Next
                     ' Only the first matching row is read. When there is none, all seven slots
                     ' keep their start value.
                     If dr2.Read Then
