@@ -358,6 +358,7 @@ Partial Public Class FPDCLASSjcsv
             End If
             Reader.Dispose()
         Catch ex As Exception
+            If Reader IsNot Nothing Then Reader.Dispose()
             Throw New Exception("Refer", ex)
         End Try
 
@@ -395,6 +396,7 @@ Partial Public Class FPDCLASSjcsv
             End If
             Reader.Dispose()
         Catch ex As Exception
+            If Reader IsNot Nothing Then Reader.Dispose()
             Throw New Exception("Refer2 " + ex.Message(), ex)
         End Try
 
