@@ -862,8 +862,8 @@ Partial Public Class FPDCLASSjcsv
                     buf &= "," & d_reader("tb2_J201807")
                     buf &= "," & d_reader("tb2_J201907")
 
-                    ' The J25xx lookups still key on tb1's NENDO, TCD and HCD. Because of the
-                    ' HCD-only join, they can differ from the tb2 row's own year.
+                    ' The J25xx lookups key on tb1's NENDO, TCD and HCD, which the joins make
+                    ' equal to the tb2 row's own keys.
                     buf &= "," & Refer2("JISY09F42", "J2501", "NENDO='" & d_reader("tb1_NENDO") & "' AND " & "TCD" & "=" & d_reader("tb1_TCD") & " AND " & "HCD" & "=" & d_reader("tb1_HCD"))
                     buf &= "," & Refer2("JISY09F42", "J2502", "NENDO='" & d_reader("tb1_NENDO") & "' AND " & "TCD" & "=" & d_reader("tb1_TCD") & " AND " & "HCD" & "=" & d_reader("tb1_HCD"))
                     buf &= "," & Refer2("JISY09F42", "J2503", "NENDO='" & d_reader("tb1_NENDO") & "' AND " & "TCD" & "=" & d_reader("tb1_TCD") & " AND " & "HCD" & "=" & d_reader("tb1_HCD"))

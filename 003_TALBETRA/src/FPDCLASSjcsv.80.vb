@@ -395,8 +395,8 @@ Partial Public Class FPDCLASSjcsv
         SQL = SQL & " inner join JISYFINP2 As tb2 On tb1.HCD =  tb2.HCD AND tb1.NENDO = tb2.NENDO AND tb1.TCD = tb2.TCD"
         SQL = SQL & " inner join JISYFINP3 As tb3 On tb1.HCD =  tb3.HCD AND tb1.NENDO = tb3.NENDO AND tb1.TCD = tb3.TCD"
         SQL = SQL & " inner join JISYFINP4 As tb4 On tb1.HCD =  tb4.HCD AND tb1.NENDO = tb4.NENDO AND tb1.TCD = tb4.TCD"
-        ' Rows are ordered by NENDO and then HCD. Lines that share both keys, such as those
-        ' multiplied by the HCD-only joins, have no defined order among themselves.
+        ' Rows are ordered by NENDO and then HCD. Lines that share both keys have no defined
+        ' order among themselves.
         SQL = SQL & " ORDER BY tb1.NENDO ASC , tb1.HCD ASC "
 
         ' This False never reaches the caller. Every normal exit overwrites it with True, and

@@ -407,7 +407,7 @@ Public Class J01公画
     End Function
 
     ''' <summary>
-    ''' Full-width input is narrowed before IsNumeric, so "１２３４" is accepted and shown as "1,234".
+    ''' Full-width input is narrowed before Decimal.TryParse, so "１２３４" is accepted and shown as "1,234".
     ''' Every field is checked and non-numeric text is replaced with 0, but focus goes to the first
     ''' bad field. A False result stops the save before anything is written.
     ''' </summary>

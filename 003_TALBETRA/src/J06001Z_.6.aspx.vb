@@ -45,7 +45,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J104201
             End If
         Else
-            ' Decimal.Parse accepts group separators, so a value already shown as "1,234" from an
+            ' CDec accepts group separators, so a value already shown as "1,234" from an
             ' earlier postback passes again and is formatted to the same text; running the check
             ' twice gives the same result. The format has no decimal places, so a fraction is
             ' rounded away in the display, e.g. "1234.4" becomes "1,234". The commas group all

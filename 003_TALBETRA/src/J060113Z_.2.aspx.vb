@@ -857,9 +857,9 @@ Partial Public Class J060113Z画
                 'データUpdate
                 Call Data_Update(db)
 
-                ' The back button's OnClientClick was just emptied. That setting persists in
-                ' ViewState, and 戻るボタン_Click relies on it: an empty value means the data was
-                ' saved, so the lock is released instead of the rows being deleted.
+                ' The back button's OnClientClick is emptied only after the commit below. That
+                ' setting persists in ViewState, and 戻るボタン_Click relies on it: an empty value
+                ' means the data was saved, so the lock is released instead of the rows being deleted.
                 Dim clsKous As New ClsKousin(db)
                 clsKous.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
                 clsKous.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ

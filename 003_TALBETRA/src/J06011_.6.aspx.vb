@@ -592,8 +592,7 @@ Partial Public Class J06011画
                     'データベース接続解除
                 Finally
                     odbc.Disconnect()
-                    ' There is no Try here, so if ExecuteSql5 throws, the connection is not closed by
-                    ' this block.
+                    ' The connection is closed here even when ExecuteSql5 throws.
                     odbc.Dispose()
                 End Try
             End If

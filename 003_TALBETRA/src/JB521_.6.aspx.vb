@@ -1308,7 +1308,7 @@ Partial Public Class JB521画
             EB_ErrorOBJ.Focus()
             Return False
         End If
-        ' Reached only when every box passed IsNumeric. Every entry box then holds a formatted
+        ' Reached only when every box passed Decimal.TryParse. Every entry box then holds a formatted
         ' number, and every total matches the boxes it sums.
         Return True
     End Function

@@ -11,7 +11,7 @@ Partial Public Class JB524画
     ''' Validates and normalises every money field in the grid, then rewrites all row totals, column
     ''' totals and the grand total. The input fields are JB1rrc, where rows rr run from 01 to 17 and
     ''' columns c are 2, 3 and 5 to 9. Each input goes through the same steps in turn. First,
-    ''' full-width characters are narrowed. Then the text is tested with IsNumeric. A failing field
+    ''' full-width characters are narrowed. Then the text is tested with Decimal.TryParse. A failing field
     ''' is reset to "0"; a passing one is reformatted as a grouped whole number. Returns True only
     ''' when no input failed. On failure, every field is still rewritten and the totals are still
     ''' recalculated before False is returned, so the page always shows totals that match the values
@@ -1418,7 +1418,7 @@ Partial Public Class JB524画
             Return False
         End If
 
-        ' Reached only when every input passed IsNumeric. All inputs are then grouped whole
+        ' Reached only when every input passed Decimal.TryParse. All inputs are then grouped whole
         ' numbers and all totals are up to date.
         Return True
     End Function

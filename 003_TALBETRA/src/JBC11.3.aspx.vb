@@ -1299,7 +1299,7 @@ Partial Public Class JBC11画
         End If
         ' Derived rows start here. They must run only after every input box above holds a number
         ' or "0", because each term is read back with Decimal.Parse, which throws on text that
-        ' IsNumeric rejected. Each ..x3 box is column 1 minus column 2 minus column 6 of its row.
+        ' Decimal.TryParse rejected. Each ..x3 box is column 1 minus column 2 minus column 6 of its row.
         ' For example, 1,000,000 - 200,000 - 50,000 shows as "750,000", and a negative difference
         ' keeps its leading minus.
         JB1013.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1011.Text) - Decimal.Parse(JB1012.Text) - Decimal.Parse(JB1016.Text))
