@@ -208,7 +208,7 @@ Partial Public Class FPDCLASSjcsv
                     '一致レコードの名称
 
                     swStr &= "," & If(Refer("保険者マスタ", "HNM", "TCD=" & Sdr1("tb1_TCD") & " AND " & "HCD" & "=" & Sdr1("tb1_HCD")) <> "",
-                                      """" & Refer("保険者マスタ", "HNM", "TCD=" & Sdr1("tb1_TCD") & " AND " & "HCD" & "=" & Sdr1("tb1_HCD")) & """", "")
+                                      """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & Sdr1("tb1_TCD") & " AND " & "HCD" & "=" & Sdr1("tb1_HCD")), """", """""") & """", "")
 
                     swStr &= "," & Sdr1.Item("tb1_J0011")
                     swStr &= "," & Sdr1.Item("tb1_J0012")
@@ -266,12 +266,12 @@ Partial Public Class FPDCLASSjcsv
                     '文字列(住所)
                     swStr &= "," &
                         If(Not IsDBNull(Sdr1.Item("tb1_J0002")) AndAlso Sdr1.Item("tb1_J0002").Length > 0,
-                           """" & Sdr1.Item("tb1_J0002") & """", "")
+                           """" & Replace(Sdr1.Item("tb1_J0002"), """", """""") & """", "")
 
                     '文字列(事業所名）
                     swStr &= "," &
                         If(Not IsDBNull(Sdr1.Item("tb1_J0003")) AndAlso Sdr1.Item("tb1_J0003").Length > 0,
-                           """" & Sdr1.Item("tb1_J0003") & """", "")
+                           """" & Replace(Sdr1.Item("tb1_J0003"), """", """""") & """", "")
 
                     ' A missing date still fills its column with a fixed blank-date text, so every
                     ' row keeps the same column count.
@@ -285,22 +285,22 @@ Partial Public Class FPDCLASSjcsv
 
                     swStr &= "," &
                         If(Not IsDBNull(Sdr1.Item("tb1_J0151")) AndAlso Sdr1.Item("tb1_J0151").Length > 0,
-                           """" & Sdr1.Item("tb1_J0151") & """", "")
+                           """" & Replace(Sdr1.Item("tb1_J0151"), """", """""") & """", "")
 
                     '文字列(事業所名　事務担当者)
                     swStr &= "," &
                         If(Not IsDBNull(Sdr1.Item("tb1_J0152")) AndAlso Sdr1.Item("tb1_J0152").Length > 0,
-                           """" & Sdr1.Item("tb1_J0152") & """", "")
+                           """" & Replace(Sdr1.Item("tb1_J0152"), """", """""") & """", "")
 
                     '文字列(事業所名　診療担当者)
                     swStr &= "," &
                         If(Not IsDBNull(Sdr1.Item("tb1_J0153")) AndAlso Sdr1.Item("tb1_J0153").Length > 0,
-                           """" & Sdr1.Item("tb1_J0153") & """", "")
+                           """" & Replace(Sdr1.Item("tb1_J0153"), """", """""") & """", "")
 
                     '文字列(事業所名　機関番号)
                     swStr &= "," &
                         If(Not IsDBNull(Sdr1.Item("tb1_J0154")) AndAlso Sdr1.Item("tb1_J0154").Length > 0,
-                           """" & Sdr1.Item("tb1_J0154") & """", "")
+                           """" & Replace(Sdr1.Item("tb1_J0154"), """", """""") & """", "")
 
                     objWriter.WriteLine(CNM_CUT(swStr))
 

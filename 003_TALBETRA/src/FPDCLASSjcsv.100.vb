@@ -803,7 +803,7 @@ Partial Public Class FPDCLASSjcsv
                     ' The insurer name is looked up by TCD and HCD only, without the year. It is
                     ' quoted when found and left as an empty, unquoted field when the lookup
                     ' returns an empty string.
-                    pCSV = pCSV & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & rdJI("tb1_TCD") & " AND " & "HCD" & "=" & rdJI("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & rdJI("tb1_TCD") & " AND " & "HCD" & "=" & rdJI("tb1_HCD")) & """", "") '保険者名
+                    pCSV = pCSV & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & rdJI("tb1_TCD") & " AND " & "HCD" & "=" & rdJI("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & rdJI("tb1_TCD") & " AND " & "HCD" & "=" & rdJI("tb1_HCD")), """", """""") & """", "") '保険者名
                     ' J0151 is truncated toward zero to 8 decimals, not rounded. For example,
                     ' 0.123456789 becomes 12345678.9, then 12345678, then 0.12345678, and
                     ' -1.234567891 becomes -1.23456789. Formatting with ToString("0.00000000")
@@ -812,7 +812,7 @@ Partial Public Class FPDCLASSjcsv
                     pCSV = pCSV & "," & (Fix(Decimal.Parse(Refer2("JISY09F22B", "J0151", "NENDO='" & rdJI("tb1_NENDO") & "' AND " & "TCD" & "=" & rdJI("tb1_TCD") & " AND " & "HCD" & "=" & rdJI("tb1_HCD"))) * 100000000) / 100000000).ToString("0.00000000") 'J0151
                     ' Each group's first field (xx10) is quoted only when it is neither null nor
                     ' empty. Null and empty both produce an empty, unquoted field.
-                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb1_J101001")), "", If(rdJI("tb1_J101001") <> "", """" & rdJI("tb1_J101001") & """", "")) 'J1010
+                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb1_J101001")), "", If(rdJI("tb1_J101001") <> "", """" & Replace(rdJI("tb1_J101001"), """", """""") & """", "")) 'J1010
                     ' The inline tags from J1010 to J1019 name the field within a group, not the
                     ' output header. Source field tbN_JN01kgg is written under the header JNgk.
                     ' For example, tb1_J101702 lands under J1027 and tb3_J301809 under J3098.
@@ -829,7 +829,7 @@ Partial Public Class FPDCLASSjcsv
                     pCSV = pCSV & "," & (Fix(Decimal.Parse(rdJI("tb1_J101701")) * 10000) / 10000).ToString("0.0000")  'J1017
                     pCSV = pCSV & "," & rdJI("tb1_J101801") 'J1018
                     pCSV = pCSV & "," & rdJI("tb1_J101901") 'J1019
-                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb1_J101002")), "", If(rdJI("tb1_J101002") <> "", """" & rdJI("tb1_J101002") & """", "")) 'J1010
+                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb1_J101002")), "", If(rdJI("tb1_J101002") <> "", """" & Replace(rdJI("tb1_J101002"), """", """""") & """", "")) 'J1010
                     pCSV = pCSV & "," & rdJI("tb1_J101102") 'J1011
                     pCSV = pCSV & "," & rdJI("tb1_J101202") 'J1012
                     pCSV = pCSV & "," & rdJI("tb1_J101302") 'J1013
@@ -839,7 +839,7 @@ Partial Public Class FPDCLASSjcsv
                     pCSV = pCSV & "," & (Fix(Decimal.Parse(rdJI("tb1_J101702")) * 10000) / 10000).ToString("0.0000")  'J1017
                     pCSV = pCSV & "," & rdJI("tb1_J101802") 'J1018
                     pCSV = pCSV & "," & rdJI("tb1_J101902") 'J1019
-                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb1_J101003")), "", If(rdJI("tb1_J101003") <> "", """" & rdJI("tb1_J101003") & """", "")) 'J1010
+                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb1_J101003")), "", If(rdJI("tb1_J101003") <> "", """" & Replace(rdJI("tb1_J101003"), """", """""") & """", "")) 'J1010
                     pCSV = pCSV & "," & rdJI("tb1_J101103") 'J1011
                     pCSV = pCSV & "," & rdJI("tb1_J101203") 'J1012
                     pCSV = pCSV & "," & rdJI("tb1_J101303") 'J1013
@@ -849,7 +849,7 @@ Partial Public Class FPDCLASSjcsv
                     pCSV = pCSV & "," & (Fix(Decimal.Parse(rdJI("tb1_J101703")) * 10000) / 10000).ToString("0.0000")  'J1017
                     pCSV = pCSV & "," & rdJI("tb1_J101803") 'J1018
                     pCSV = pCSV & "," & rdJI("tb1_J101903") 'J1019
-                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb1_J101004")), "", If(rdJI("tb1_J101004") <> "", """" & rdJI("tb1_J101004") & """", "")) 'J1010
+                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb1_J101004")), "", If(rdJI("tb1_J101004") <> "", """" & Replace(rdJI("tb1_J101004"), """", """""") & """", "")) 'J1010
                     pCSV = pCSV & "," & rdJI("tb1_J101104") 'J1011
                     pCSV = pCSV & "," & rdJI("tb1_J101204") 'J1012
                     pCSV = pCSV & "," & rdJI("tb1_J101304") 'J1013
@@ -859,7 +859,7 @@ Partial Public Class FPDCLASSjcsv
                     pCSV = pCSV & "," & (Fix(Decimal.Parse(rdJI("tb1_J101704")) * 10000) / 10000).ToString("0.0000")  'J1017
                     pCSV = pCSV & "," & rdJI("tb1_J101804") 'J1018
                     pCSV = pCSV & "," & rdJI("tb1_J101904") 'J1019
-                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb1_J101005")), "", If(rdJI("tb1_J101005") <> "", """" & rdJI("tb1_J101005") & """", "")) 'J1010
+                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb1_J101005")), "", If(rdJI("tb1_J101005") <> "", """" & Replace(rdJI("tb1_J101005"), """", """""") & """", "")) 'J1010
                     pCSV = pCSV & "," & rdJI("tb1_J101105") 'J1011
                     pCSV = pCSV & "," & rdJI("tb1_J101205") 'J1012
                     pCSV = pCSV & "," & rdJI("tb1_J101305") 'J1013
@@ -869,7 +869,7 @@ Partial Public Class FPDCLASSjcsv
                     pCSV = pCSV & "," & (Fix(Decimal.Parse(rdJI("tb1_J101705")) * 10000) / 10000).ToString("0.0000")  'J1017
                     pCSV = pCSV & "," & rdJI("tb1_J101805") 'J1018
                     pCSV = pCSV & "," & rdJI("tb1_J101905") 'J1019
-                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb1_J101006")), "", If(rdJI("tb1_J101006") <> "", """" & rdJI("tb1_J101006") & """", "")) 'J1010
+                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb1_J101006")), "", If(rdJI("tb1_J101006") <> "", """" & Replace(rdJI("tb1_J101006"), """", """""") & """", "")) 'J1010
                     pCSV = pCSV & "," & rdJI("tb1_J101106") 'J1011
                     pCSV = pCSV & "," & rdJI("tb1_J101206") 'J1012
                     pCSV = pCSV & "," & rdJI("tb1_J101306") 'J1013
@@ -879,7 +879,7 @@ Partial Public Class FPDCLASSjcsv
                     pCSV = pCSV & "," & (Fix(Decimal.Parse(rdJI("tb1_J101706")) * 10000) / 10000).ToString("0.0000")  'J1017
                     pCSV = pCSV & "," & rdJI("tb1_J101806") 'J1018
                     pCSV = pCSV & "," & rdJI("tb1_J101906") 'J1019
-                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb1_J101007")), "", If(rdJI("tb1_J101007") <> "", """" & rdJI("tb1_J101007") & """", "")) 'J1010
+                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb1_J101007")), "", If(rdJI("tb1_J101007") <> "", """" & Replace(rdJI("tb1_J101007"), """", """""") & """", "")) 'J1010
                     pCSV = pCSV & "," & rdJI("tb1_J101107") 'J1011
                     pCSV = pCSV & "," & rdJI("tb1_J101207") 'J1012
                     pCSV = pCSV & "," & rdJI("tb1_J101307") 'J1013
@@ -889,7 +889,7 @@ Partial Public Class FPDCLASSjcsv
                     pCSV = pCSV & "," & (Fix(Decimal.Parse(rdJI("tb1_J101707")) * 10000) / 10000).ToString("0.0000")  'J1017
                     pCSV = pCSV & "," & rdJI("tb1_J101807") 'J1018
                     pCSV = pCSV & "," & rdJI("tb1_J101907") 'J1019
-                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb1_J101008")), "", If(rdJI("tb1_J101008") <> "", """" & rdJI("tb1_J101008") & """", "")) 'J1010
+                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb1_J101008")), "", If(rdJI("tb1_J101008") <> "", """" & Replace(rdJI("tb1_J101008"), """", """""") & """", "")) 'J1010
                     pCSV = pCSV & "," & rdJI("tb1_J101108") 'J1011
                     pCSV = pCSV & "," & rdJI("tb1_J101208") 'J1012
                     pCSV = pCSV & "," & rdJI("tb1_J101308") 'J1013
@@ -899,7 +899,7 @@ Partial Public Class FPDCLASSjcsv
                     pCSV = pCSV & "," & (Fix(Decimal.Parse(rdJI("tb1_J101708")) * 10000) / 10000).ToString("0.0000")  'J1017
                     pCSV = pCSV & "," & rdJI("tb1_J101808") 'J1018
                     pCSV = pCSV & "," & rdJI("tb1_J101908") 'J1019
-                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb1_J101009")), "", If(rdJI("tb1_J101009") <> "", """" & rdJI("tb1_J101009") & """", "")) 'J1010
+                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb1_J101009")), "", If(rdJI("tb1_J101009") <> "", """" & Replace(rdJI("tb1_J101009"), """", """""") & """", "")) 'J1010
                     pCSV = pCSV & "," & rdJI("tb1_J101109") 'J1011
                     pCSV = pCSV & "," & rdJI("tb1_J101209") 'J1012
                     pCSV = pCSV & "," & rdJI("tb1_J101309") 'J1013
@@ -924,7 +924,7 @@ Partial Public Class FPDCLASSjcsv
                     ' The tb2 block repeats the tb1 formatting rules. Field xx10 is quoted when
                     ' non-empty, xx17 is truncated to 4 decimals, and the rest are written as they
                     ' are.
-                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb2_J201001")), "", If(rdJI("tb2_J201001") <> "", """" & rdJI("tb2_J201001") & """", "")) 'J2010
+                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb2_J201001")), "", If(rdJI("tb2_J201001") <> "", """" & Replace(rdJI("tb2_J201001"), """", """""") & """", "")) 'J2010
                     pCSV = pCSV & "," & rdJI("tb2_J201101") 'J2011
                     pCSV = pCSV & "," & rdJI("tb2_J201201") 'J2012
                     pCSV = pCSV & "," & rdJI("tb2_J201301") 'J2013
@@ -934,7 +934,7 @@ Partial Public Class FPDCLASSjcsv
                     pCSV = pCSV & "," & (Fix(Decimal.Parse(rdJI("tb2_J201701")) * 10000) / 10000).ToString("0.0000")  'J2017
                     pCSV = pCSV & "," & rdJI("tb2_J201801") 'J2018
                     pCSV = pCSV & "," & rdJI("tb2_J201901") 'J2019
-                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb2_J201002")), "", If(rdJI("tb2_J201002") <> "", """" & rdJI("tb2_J201002") & """", "")) 'J2010
+                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb2_J201002")), "", If(rdJI("tb2_J201002") <> "", """" & Replace(rdJI("tb2_J201002"), """", """""") & """", "")) 'J2010
                     pCSV = pCSV & "," & rdJI("tb2_J201102") 'J2011
                     pCSV = pCSV & "," & rdJI("tb2_J201202") 'J2012
                     pCSV = pCSV & "," & rdJI("tb2_J201302") 'J2013
@@ -944,7 +944,7 @@ Partial Public Class FPDCLASSjcsv
                     pCSV = pCSV & "," & (Fix(Decimal.Parse(rdJI("tb2_J201702")) * 10000) / 10000).ToString("0.0000")  'J2017
                     pCSV = pCSV & "," & rdJI("tb2_J201802") 'J2018
                     pCSV = pCSV & "," & rdJI("tb2_J201902") 'J2019
-                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb2_J201003")), "", If(rdJI("tb2_J201003") <> "", """" & rdJI("tb2_J201003") & """", "")) 'J2010
+                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb2_J201003")), "", If(rdJI("tb2_J201003") <> "", """" & Replace(rdJI("tb2_J201003"), """", """""") & """", "")) 'J2010
                     pCSV = pCSV & "," & rdJI("tb2_J201103") 'J2011
                     pCSV = pCSV & "," & rdJI("tb2_J201203") 'J2012
                     pCSV = pCSV & "," & rdJI("tb2_J201303") 'J2013
@@ -954,7 +954,7 @@ Partial Public Class FPDCLASSjcsv
                     pCSV = pCSV & "," & (Fix(Decimal.Parse(rdJI("tb2_J201703")) * 10000) / 10000).ToString("0.0000")  'J2017
                     pCSV = pCSV & "," & rdJI("tb2_J201803") 'J2018
                     pCSV = pCSV & "," & rdJI("tb2_J201903") 'J2019
-                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb2_J201004")), "", If(rdJI("tb2_J201004") <> "", """" & rdJI("tb2_J201004") & """", "")) 'J2010
+                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb2_J201004")), "", If(rdJI("tb2_J201004") <> "", """" & Replace(rdJI("tb2_J201004"), """", """""") & """", "")) 'J2010
                     pCSV = pCSV & "," & rdJI("tb2_J201104") 'J2011
                     pCSV = pCSV & "," & rdJI("tb2_J201204") 'J2012
                     pCSV = pCSV & "," & rdJI("tb2_J201304") 'J2013
@@ -964,7 +964,7 @@ Partial Public Class FPDCLASSjcsv
                     pCSV = pCSV & "," & (Fix(Decimal.Parse(rdJI("tb2_J201704")) * 10000) / 10000).ToString("0.0000")  'J2017
                     pCSV = pCSV & "," & rdJI("tb2_J201804") 'J2018
                     pCSV = pCSV & "," & rdJI("tb2_J201904") 'J2019
-                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb2_J201005")), "", If(rdJI("tb2_J201005") <> "", """" & rdJI("tb2_J201005") & """", "")) 'J2010
+                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb2_J201005")), "", If(rdJI("tb2_J201005") <> "", """" & Replace(rdJI("tb2_J201005"), """", """""") & """", "")) 'J2010
                     pCSV = pCSV & "," & rdJI("tb2_J201105") 'J2011
                     pCSV = pCSV & "," & rdJI("tb2_J201205") 'J2012
                     pCSV = pCSV & "," & rdJI("tb2_J201305") 'J2013
@@ -974,7 +974,7 @@ Partial Public Class FPDCLASSjcsv
                     pCSV = pCSV & "," & (Fix(Decimal.Parse(rdJI("tb2_J201705")) * 10000) / 10000).ToString("0.0000")  'J2017
                     pCSV = pCSV & "," & rdJI("tb2_J201805") 'J2018
                     pCSV = pCSV & "," & rdJI("tb2_J201905") 'J2019
-                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb2_J201006")), "", If(rdJI("tb2_J201006") <> "", """" & rdJI("tb2_J201006") & """", "")) 'J2010
+                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb2_J201006")), "", If(rdJI("tb2_J201006") <> "", """" & Replace(rdJI("tb2_J201006"), """", """""") & """", "")) 'J2010
                     pCSV = pCSV & "," & rdJI("tb2_J201106") 'J2011
                     pCSV = pCSV & "," & rdJI("tb2_J201206") 'J2012
                     pCSV = pCSV & "," & rdJI("tb2_J201306") 'J2013
@@ -984,7 +984,7 @@ Partial Public Class FPDCLASSjcsv
                     pCSV = pCSV & "," & (Fix(Decimal.Parse(rdJI("tb2_J201706")) * 10000) / 10000).ToString("0.0000")  'J2017
                     pCSV = pCSV & "," & rdJI("tb2_J201806") 'J2018
                     pCSV = pCSV & "," & rdJI("tb2_J201906") 'J2019
-                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb2_J201007")), "", If(rdJI("tb2_J201007") <> "", """" & rdJI("tb2_J201007") & """", "")) 'J2010
+                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb2_J201007")), "", If(rdJI("tb2_J201007") <> "", """" & Replace(rdJI("tb2_J201007"), """", """""") & """", "")) 'J2010
                     pCSV = pCSV & "," & rdJI("tb2_J201107") 'J2011
                     pCSV = pCSV & "," & rdJI("tb2_J201207") 'J2012
                     pCSV = pCSV & "," & rdJI("tb2_J201307") 'J2013
@@ -994,7 +994,7 @@ Partial Public Class FPDCLASSjcsv
                     pCSV = pCSV & "," & (Fix(Decimal.Parse(rdJI("tb2_J201707")) * 10000) / 10000).ToString("0.0000")  'J2017
                     pCSV = pCSV & "," & rdJI("tb2_J201807") 'J2018
                     pCSV = pCSV & "," & rdJI("tb2_J201907") 'J2019
-                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb2_J201008")), "", If(rdJI("tb2_J201008") <> "", """" & rdJI("tb2_J201008") & """", "")) 'J2010
+                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb2_J201008")), "", If(rdJI("tb2_J201008") <> "", """" & Replace(rdJI("tb2_J201008"), """", """""") & """", "")) 'J2010
                     pCSV = pCSV & "," & rdJI("tb2_J201108") 'J2011
                     pCSV = pCSV & "," & rdJI("tb2_J201208") 'J2012
                     pCSV = pCSV & "," & rdJI("tb2_J201308") 'J2013
@@ -1004,7 +1004,7 @@ Partial Public Class FPDCLASSjcsv
                     pCSV = pCSV & "," & (Fix(Decimal.Parse(rdJI("tb2_J201708")) * 10000) / 10000).ToString("0.0000")  'J2017
                     pCSV = pCSV & "," & rdJI("tb2_J201808") 'J2018
                     pCSV = pCSV & "," & rdJI("tb2_J201908") 'J2019
-                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb2_J201009")), "", If(rdJI("tb2_J201009") <> "", """" & rdJI("tb2_J201009") & """", "")) 'J2010
+                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb2_J201009")), "", If(rdJI("tb2_J201009") <> "", """" & Replace(rdJI("tb2_J201009"), """", """""") & """", "")) 'J2010
                     pCSV = pCSV & "," & rdJI("tb2_J201109") 'J2011
                     pCSV = pCSV & "," & rdJI("tb2_J201209") 'J2012
                     pCSV = pCSV & "," & rdJI("tb2_J201309") 'J2013
@@ -1024,7 +1024,7 @@ Partial Public Class FPDCLASSjcsv
                     pCSV = pCSV & "," & Refer2("JISY09F22B", "J2509", "NENDO='" & rdJI("tb1_NENDO") & "' AND " & "TCD" & "=" & rdJI("tb1_TCD") & " AND " & "HCD" & "=" & rdJI("tb1_HCD")) 'J2509
                     ' The tb3 groups skip xx16, so each group writes nine values. Here xx17
                     ' directly follows xx15.
-                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb3_J301001")), "", If(rdJI("tb3_J301001") <> "", """" & rdJI("tb3_J301001") & """", "")) 'J3010
+                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb3_J301001")), "", If(rdJI("tb3_J301001") <> "", """" & Replace(rdJI("tb3_J301001"), """", """""") & """", "")) 'J3010
                     pCSV = pCSV & "," & rdJI("tb3_J301101") 'J3011
                     pCSV = pCSV & "," & rdJI("tb3_J301201") 'J3012
                     pCSV = pCSV & "," & rdJI("tb3_J301301") 'J3013
@@ -1033,7 +1033,7 @@ Partial Public Class FPDCLASSjcsv
                     pCSV = pCSV & "," & (Fix(Decimal.Parse(rdJI("tb3_J301701")) * 10000) / 10000).ToString("0.0000")  'J3017
                     pCSV = pCSV & "," & rdJI("tb3_J301801") 'J3018
                     pCSV = pCSV & "," & rdJI("tb3_J301901") 'J3019
-                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb3_J301002")), "", If(rdJI("tb3_J301002") <> "", """" & rdJI("tb3_J301002") & """", "")) 'J3010
+                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb3_J301002")), "", If(rdJI("tb3_J301002") <> "", """" & Replace(rdJI("tb3_J301002"), """", """""") & """", "")) 'J3010
                     pCSV = pCSV & "," & rdJI("tb3_J301102") 'J3011
                     pCSV = pCSV & "," & rdJI("tb3_J301202") 'J3012
                     pCSV = pCSV & "," & rdJI("tb3_J301302") 'J3013
@@ -1042,7 +1042,7 @@ Partial Public Class FPDCLASSjcsv
                     pCSV = pCSV & "," & (Fix(Decimal.Parse(rdJI("tb3_J301702")) * 10000) / 10000).ToString("0.0000")  'J3017
                     pCSV = pCSV & "," & rdJI("tb3_J301802") 'J3018
                     pCSV = pCSV & "," & rdJI("tb3_J301902") 'J3019
-                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb3_J301003")), "", If(rdJI("tb3_J301003") <> "", """" & rdJI("tb3_J301003") & """", "")) 'J3010
+                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb3_J301003")), "", If(rdJI("tb3_J301003") <> "", """" & Replace(rdJI("tb3_J301003"), """", """""") & """", "")) 'J3010
                     pCSV = pCSV & "," & rdJI("tb3_J301103") 'J3011
                     pCSV = pCSV & "," & rdJI("tb3_J301203") 'J3012
                     pCSV = pCSV & "," & rdJI("tb3_J301303") 'J3013
@@ -1051,7 +1051,7 @@ Partial Public Class FPDCLASSjcsv
                     pCSV = pCSV & "," & (Fix(Decimal.Parse(rdJI("tb3_J301703")) * 10000) / 10000).ToString("0.0000")  'J3017
                     pCSV = pCSV & "," & rdJI("tb3_J301803") 'J3018
                     pCSV = pCSV & "," & rdJI("tb3_J301903") 'J3019
-                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb3_J301004")), "", If(rdJI("tb3_J301004") <> "", """" & rdJI("tb3_J301004") & """", "")) 'J3010
+                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb3_J301004")), "", If(rdJI("tb3_J301004") <> "", """" & Replace(rdJI("tb3_J301004"), """", """""") & """", "")) 'J3010
                     pCSV = pCSV & "," & rdJI("tb3_J301104") 'J3011
                     pCSV = pCSV & "," & rdJI("tb3_J301204") 'J3012
                     pCSV = pCSV & "," & rdJI("tb3_J301304") 'J3013
@@ -1060,7 +1060,7 @@ Partial Public Class FPDCLASSjcsv
                     pCSV = pCSV & "," & (Fix(Decimal.Parse(rdJI("tb3_J301704")) * 10000) / 10000).ToString("0.0000")  'J3017
                     pCSV = pCSV & "," & rdJI("tb3_J301804") 'J3018
                     pCSV = pCSV & "," & rdJI("tb3_J301904") 'J3019
-                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb3_J301005")), "", If(rdJI("tb3_J301005") <> "", """" & rdJI("tb3_J301005") & """", "")) 'J3010
+                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb3_J301005")), "", If(rdJI("tb3_J301005") <> "", """" & Replace(rdJI("tb3_J301005"), """", """""") & """", "")) 'J3010
                     pCSV = pCSV & "," & rdJI("tb3_J301105") 'J3011
                     pCSV = pCSV & "," & rdJI("tb3_J301205") 'J3012
                     pCSV = pCSV & "," & rdJI("tb3_J301305") 'J3013
@@ -1069,7 +1069,7 @@ Partial Public Class FPDCLASSjcsv
                     pCSV = pCSV & "," & (Fix(Decimal.Parse(rdJI("tb3_J301705")) * 10000) / 10000).ToString("0.0000")  'J3017
                     pCSV = pCSV & "," & rdJI("tb3_J301805") 'J3018
                     pCSV = pCSV & "," & rdJI("tb3_J301905") 'J3019
-                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb3_J301006")), "", If(rdJI("tb3_J301006") <> "", """" & rdJI("tb3_J301006") & """", "")) 'J3010
+                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb3_J301006")), "", If(rdJI("tb3_J301006") <> "", """" & Replace(rdJI("tb3_J301006"), """", """""") & """", "")) 'J3010
                     pCSV = pCSV & "," & rdJI("tb3_J301106") 'J3011
                     pCSV = pCSV & "," & rdJI("tb3_J301206") 'J3012
                     pCSV = pCSV & "," & rdJI("tb3_J301306") 'J3013
@@ -1078,7 +1078,7 @@ Partial Public Class FPDCLASSjcsv
                     pCSV = pCSV & "," & (Fix(Decimal.Parse(rdJI("tb3_J301706")) * 10000) / 10000).ToString("0.0000")  'J3017
                     pCSV = pCSV & "," & rdJI("tb3_J301806") 'J3018
                     pCSV = pCSV & "," & rdJI("tb3_J301906") 'J3019
-                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb3_J301007")), "", If(rdJI("tb3_J301007") <> "", """" & rdJI("tb3_J301007") & """", "")) 'J3010
+                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb3_J301007")), "", If(rdJI("tb3_J301007") <> "", """" & Replace(rdJI("tb3_J301007"), """", """""") & """", "")) 'J3010
                     pCSV = pCSV & "," & rdJI("tb3_J301107") 'J3011
                     pCSV = pCSV & "," & rdJI("tb3_J301207") 'J3012
                     pCSV = pCSV & "," & rdJI("tb3_J301307") 'J3013
@@ -1087,7 +1087,7 @@ Partial Public Class FPDCLASSjcsv
                     pCSV = pCSV & "," & (Fix(Decimal.Parse(rdJI("tb3_J301707")) * 10000) / 10000).ToString("0.0000")  'J3017
                     pCSV = pCSV & "," & rdJI("tb3_J301807") 'J3018
                     pCSV = pCSV & "," & rdJI("tb3_J301907") 'J3019
-                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb3_J301008")), "", If(rdJI("tb3_J301008") <> "", """" & rdJI("tb3_J301008") & """", "")) 'J3010
+                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb3_J301008")), "", If(rdJI("tb3_J301008") <> "", """" & Replace(rdJI("tb3_J301008"), """", """""") & """", "")) 'J3010
                     pCSV = pCSV & "," & rdJI("tb3_J301108") 'J3011
                     pCSV = pCSV & "," & rdJI("tb3_J301208") 'J3012
                     pCSV = pCSV & "," & rdJI("tb3_J301308") 'J3013
@@ -1096,7 +1096,7 @@ Partial Public Class FPDCLASSjcsv
                     pCSV = pCSV & "," & (Fix(Decimal.Parse(rdJI("tb3_J301708")) * 10000) / 10000).ToString("0.0000")  'J3017
                     pCSV = pCSV & "," & rdJI("tb3_J301808") 'J3018
                     pCSV = pCSV & "," & rdJI("tb3_J301908") 'J3019
-                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb3_J301009")), "", If(rdJI("tb3_J301009") <> "", """" & rdJI("tb3_J301009") & """", "")) 'J3010
+                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb3_J301009")), "", If(rdJI("tb3_J301009") <> "", """" & Replace(rdJI("tb3_J301009"), """", """""") & """", "")) 'J3010
                     pCSV = pCSV & "," & rdJI("tb3_J301109") 'J3011
                     pCSV = pCSV & "," & rdJI("tb3_J301209") 'J3012
                     pCSV = pCSV & "," & rdJI("tb3_J301309") 'J3013
@@ -1117,7 +1117,7 @@ Partial Public Class FPDCLASSjcsv
                     pCSV = pCSV & "," & Refer2("JISY09F22B", "J3509", "NENDO='" & rdJI("tb1_NENDO") & "' AND " & "TCD" & "=" & rdJI("tb1_TCD") & " AND " & "HCD" & "=" & rdJI("tb1_HCD")) 'J3509
 
                     ' The tb4 block has the same nine-field layout and formatting as tb3.
-                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb4_J401001")), "", If(rdJI("tb4_J401001") <> "", """" & rdJI("tb4_J401001") & """", "")) 'J4010
+                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb4_J401001")), "", If(rdJI("tb4_J401001") <> "", """" & Replace(rdJI("tb4_J401001"), """", """""") & """", "")) 'J4010
                     pCSV = pCSV & "," & rdJI("tb4_J401101") 'J4011
                     pCSV = pCSV & "," & rdJI("tb4_J401201") 'J4012
                     pCSV = pCSV & "," & rdJI("tb4_J401301") 'J4013
@@ -1126,7 +1126,7 @@ Partial Public Class FPDCLASSjcsv
                     pCSV = pCSV & "," & (Fix(Decimal.Parse(rdJI("tb4_J401701")) * 10000) / 10000).ToString("0.0000")  'J4017
                     pCSV = pCSV & "," & rdJI("tb4_J401801") 'J4018
                     pCSV = pCSV & "," & rdJI("tb4_J401901") 'J4019
-                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb4_J401002")), "", If(rdJI("tb4_J401002") <> "", """" & rdJI("tb4_J401002") & """", "")) 'J4010
+                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb4_J401002")), "", If(rdJI("tb4_J401002") <> "", """" & Replace(rdJI("tb4_J401002"), """", """""") & """", "")) 'J4010
                     pCSV = pCSV & "," & rdJI("tb4_J401102") 'J4011
                     pCSV = pCSV & "," & rdJI("tb4_J401202") 'J4012
                     pCSV = pCSV & "," & rdJI("tb4_J401302") 'J4013
@@ -1135,7 +1135,7 @@ Partial Public Class FPDCLASSjcsv
                     pCSV = pCSV & "," & (Fix(Decimal.Parse(rdJI("tb4_J401702")) * 10000) / 10000).ToString("0.0000")  'J4017
                     pCSV = pCSV & "," & rdJI("tb4_J401802") 'J4018
                     pCSV = pCSV & "," & rdJI("tb4_J401902") 'J4019
-                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb4_J401003")), "", If(rdJI("tb4_J401003") <> "", """" & rdJI("tb4_J401003") & """", "")) 'J4010
+                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb4_J401003")), "", If(rdJI("tb4_J401003") <> "", """" & Replace(rdJI("tb4_J401003"), """", """""") & """", "")) 'J4010
                     pCSV = pCSV & "," & rdJI("tb4_J401103") 'J4011
                     pCSV = pCSV & "," & rdJI("tb4_J401203") 'J4012
                     pCSV = pCSV & "," & rdJI("tb4_J401303") 'J4013
@@ -1144,7 +1144,7 @@ Partial Public Class FPDCLASSjcsv
                     pCSV = pCSV & "," & (Fix(Decimal.Parse(rdJI("tb4_J401703")) * 10000) / 10000).ToString("0.0000")  'J4017
                     pCSV = pCSV & "," & rdJI("tb4_J401803") 'J4018
                     pCSV = pCSV & "," & rdJI("tb4_J401903") 'J4019
-                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb4_J401004")), "", If(rdJI("tb4_J401004") <> "", """" & rdJI("tb4_J401004") & """", "")) 'J4010
+                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb4_J401004")), "", If(rdJI("tb4_J401004") <> "", """" & Replace(rdJI("tb4_J401004"), """", """""") & """", "")) 'J4010
                     pCSV = pCSV & "," & rdJI("tb4_J401104") 'J4011
                     pCSV = pCSV & "," & rdJI("tb4_J401204") 'J4012
                     pCSV = pCSV & "," & rdJI("tb4_J401304") 'J4013
@@ -1153,7 +1153,7 @@ Partial Public Class FPDCLASSjcsv
                     pCSV = pCSV & "," & (Fix(Decimal.Parse(rdJI("tb4_J401704")) * 10000) / 10000).ToString("0.0000")  'J4017
                     pCSV = pCSV & "," & rdJI("tb4_J401804") 'J4018
                     pCSV = pCSV & "," & rdJI("tb4_J401904") 'J4019
-                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb4_J401005")), "", If(rdJI("tb4_J401005") <> "", """" & rdJI("tb4_J401005") & """", "")) 'J4010
+                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb4_J401005")), "", If(rdJI("tb4_J401005") <> "", """" & Replace(rdJI("tb4_J401005"), """", """""") & """", "")) 'J4010
                     pCSV = pCSV & "," & rdJI("tb4_J401105") 'J4011
                     pCSV = pCSV & "," & rdJI("tb4_J401205") 'J4012
                     pCSV = pCSV & "," & rdJI("tb4_J401305") 'J4013
@@ -1162,7 +1162,7 @@ Partial Public Class FPDCLASSjcsv
                     pCSV = pCSV & "," & (Fix(Decimal.Parse(rdJI("tb4_J401705")) * 10000) / 10000).ToString("0.0000")  'J4017
                     pCSV = pCSV & "," & rdJI("tb4_J401805") 'J4018
                     pCSV = pCSV & "," & rdJI("tb4_J401905") 'J4019
-                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb4_J401006")), "", If(rdJI("tb4_J401006") <> "", """" & rdJI("tb4_J401006") & """", "")) 'J4010
+                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb4_J401006")), "", If(rdJI("tb4_J401006") <> "", """" & Replace(rdJI("tb4_J401006"), """", """""") & """", "")) 'J4010
                     pCSV = pCSV & "," & rdJI("tb4_J401106") 'J4011
                     pCSV = pCSV & "," & rdJI("tb4_J401206") 'J4012
                     pCSV = pCSV & "," & rdJI("tb4_J401306") 'J4013
@@ -1171,7 +1171,7 @@ Partial Public Class FPDCLASSjcsv
                     pCSV = pCSV & "," & (Fix(Decimal.Parse(rdJI("tb4_J401706")) * 10000) / 10000).ToString("0.0000")  'J4017
                     pCSV = pCSV & "," & rdJI("tb4_J401806") 'J4018
                     pCSV = pCSV & "," & rdJI("tb4_J401906") 'J4019
-                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb4_J401007")), "", If(rdJI("tb4_J401007") <> "", """" & rdJI("tb4_J401007") & """", "")) 'J4010
+                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb4_J401007")), "", If(rdJI("tb4_J401007") <> "", """" & Replace(rdJI("tb4_J401007"), """", """""") & """", "")) 'J4010
                     pCSV = pCSV & "," & rdJI("tb4_J401107") 'J4011
                     pCSV = pCSV & "," & rdJI("tb4_J401207") 'J4012
                     pCSV = pCSV & "," & rdJI("tb4_J401307") 'J4013
@@ -1180,7 +1180,7 @@ Partial Public Class FPDCLASSjcsv
                     pCSV = pCSV & "," & (Fix(Decimal.Parse(rdJI("tb4_J401707")) * 10000) / 10000).ToString("0.0000")  'J4017
                     pCSV = pCSV & "," & rdJI("tb4_J401807") 'J4018
                     pCSV = pCSV & "," & rdJI("tb4_J401907") 'J4019
-                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb4_J401008")), "", If(rdJI("tb4_J401008") <> "", """" & rdJI("tb4_J401008") & """", "")) 'J4010
+                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb4_J401008")), "", If(rdJI("tb4_J401008") <> "", """" & Replace(rdJI("tb4_J401008"), """", """""") & """", "")) 'J4010
                     pCSV = pCSV & "," & rdJI("tb4_J401108") 'J4011
                     pCSV = pCSV & "," & rdJI("tb4_J401208") 'J4012
                     pCSV = pCSV & "," & rdJI("tb4_J401308") 'J4013
@@ -1189,7 +1189,7 @@ Partial Public Class FPDCLASSjcsv
                     pCSV = pCSV & "," & (Fix(Decimal.Parse(rdJI("tb4_J401708")) * 10000) / 10000).ToString("0.0000")  'J4017
                     pCSV = pCSV & "," & rdJI("tb4_J401808") 'J4018
                     pCSV = pCSV & "," & rdJI("tb4_J401908") 'J4019
-                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb4_J401009")), "", If(rdJI("tb4_J401009") <> "", """" & rdJI("tb4_J401009") & """", "")) 'J4010
+                    pCSV = pCSV & "," & If(IsDBNull(rdJI("tb4_J401009")), "", If(rdJI("tb4_J401009") <> "", """" & Replace(rdJI("tb4_J401009"), """", """""") & """", "")) 'J4010
                     pCSV = pCSV & "," & rdJI("tb4_J401109") 'J4011
                     pCSV = pCSV & "," & rdJI("tb4_J401209") 'J4012
                     pCSV = pCSV & "," & rdJI("tb4_J401309") 'J4013

@@ -325,7 +325,7 @@ Partial Public Class FPDCLASSjcsv
                     ' Refer is called twice, once to test for a name and once to write it. When
                     ' there is no name the field is left empty and unquoted rather than written as
                     ' "".
-                    wrstr = wrstr & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & cmd("tb1_TCD") & " AND " & "HCD" & "=" & cmd("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & cmd("tb1_TCD") & " AND " & "HCD" & "=" & cmd("tb1_HCD")) & """", "")
+                    wrstr = wrstr & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & cmd("tb1_TCD") & " AND " & "HCD" & "=" & cmd("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & cmd("tb1_TCD") & " AND " & "HCD" & "=" & cmd("tb1_HCD")), """", """""") & """", "")
 
                     ' Truncates toward zero at 8 decimals and always prints 8 places. For example,
                     ' 1.234567899 gives 1.23456789, -1.234567899 gives -1.23456789, and 2 gives

@@ -317,7 +317,7 @@ Partial Public Class FPDCLASSjcsv
                     ' The name is quoted only when the lookup returns text. An empty result leaves
                     ' the field empty with no quotes. The lookup runs twice per row with the same
                     ' condition, so both calls must be changed together.
-                    strOUT += "," & If(Refer("保険者マスタ", "HNM", "TCD=" & rs.Item("tb1_TCD") & " AND " & "HCD" & "=" & rs.Item("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & rs.Item("tb1_TCD") & " AND " & "HCD" & "=" & rs.Item("tb1_HCD")) & """", "")
+                    strOUT += "," & If(Refer("保険者マスタ", "HNM", "TCD=" & rs.Item("tb1_TCD") & " AND " & "HCD" & "=" & rs.Item("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & rs.Item("tb1_TCD") & " AND " & "HCD" & "=" & rs.Item("tb1_HCD")), """", """""") & """", "")
                     ' Decimal keeps the scaling exact, and Fix truncates toward zero instead of
                     ' rounding. For example, 0.123456789 × 100000000 = 12345678.9, Fix gives
                     ' 12345678, and dividing back gives 0.12345678. -0.123456789 becomes

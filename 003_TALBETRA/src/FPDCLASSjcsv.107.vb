@@ -327,7 +327,7 @@ Partial Public Class FPDCLASSjcsv
                     ' The name lookup runs twice per row: once to test for a non-empty result and
                     ' once to write it. An empty result leaves the field empty with no quotes.
                     ' Otherwise the name is wrapped in quotes.
-                    strDCSV = strDCSV & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & drJY08("tb1_TCD") & " AND " & "HCD" & "=" & drJY08("tb1_HCD")) <> "", ControlChars.Quote & Refer("保険者マスタ", "HNM", "TCD=" & drJY08("tb1_TCD") & " AND " & "HCD" & "=" & drJY08("tb1_HCD")) & ControlChars.Quote, "")
+                    strDCSV = strDCSV & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & drJY08("tb1_TCD") & " AND " & "HCD" & "=" & drJY08("tb1_HCD")) <> "", ControlChars.Quote & Replace(Refer("保険者マスタ", "HNM", "TCD=" & drJY08("tb1_TCD") & " AND " & "HCD" & "=" & drJY08("tb1_HCD")), ControlChars.Quote, ControlChars.Quote & ControlChars.Quote) & ControlChars.Quote, "")
                     ' J0001 is truncated, not rounded, to eight decimal places, then padded to
                     ' exactly eight. For example, 0.123456789 times 100000000 is 12345678.9, Fix
                     ' gives 12345678, and the field prints as "0.12345678"; 1.5 prints as

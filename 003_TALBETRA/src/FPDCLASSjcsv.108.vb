@@ -677,7 +677,7 @@ Partial Public Class FPDCLASSjcsv
                     ' name and once to write it. A non-empty name is quoted and an empty one
                     ' leaves an empty field. TCD and HCD are put into the filter as bare, unquoted
                     ' values.
-                    buf &= "," & If(Refer("保険者マスタ", "HNM", "TCD=" & d_reader("tb1_TCD") & " AND " & "HCD" & "=" & d_reader("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & d_reader("tb1_TCD") & " AND " & "HCD" & "=" & d_reader("tb1_HCD")) & """", "")
+                    buf &= "," & If(Refer("保険者マスタ", "HNM", "TCD=" & d_reader("tb1_TCD") & " AND " & "HCD" & "=" & d_reader("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & d_reader("tb1_TCD") & " AND " & "HCD" & "=" & d_reader("tb1_HCD")), """", """""") & """", "")
                     ' Truncates toward zero at eight decimals and always prints eight. For
                     ' example, 0.123456789 gives 12345678.9 after scaling, 12345678 after Fix, and
                     ' 0.12345678 when printed. A negative value is cut toward zero, so
@@ -687,7 +687,7 @@ Partial Public Class FPDCLASSjcsv
                     ' Field 0 of every group is text. A NULL or empty value gives an empty field,
                     ' and any other value is wrapped in double quotes. Every block's groups start
                     ' with this rule.
-                    buf &= "," & If(IsDBNull(d_reader("tb1_J101001")), "", If(d_reader("tb1_J101001") <> "", """" & d_reader("tb1_J101001") & """", ""))
+                    buf &= "," & If(IsDBNull(d_reader("tb1_J101001")), "", If(d_reader("tb1_J101001") <> "", """" & Replace(d_reader("tb1_J101001"), """", """""") & """", ""))
                     ' The other plain fields are appended as the reader returns them, with no
                     ' quoting or number formatting.
                     buf &= "," & d_reader("tb1_J101101")
@@ -704,7 +704,7 @@ Partial Public Class FPDCLASSjcsv
                     buf &= "," & d_reader("tb1_J101801")
                     buf &= "," & d_reader("tb1_J101901")
 
-                    buf &= "," & If(IsDBNull(d_reader("tb1_J101002")), "", If(d_reader("tb1_J101002") <> "", """" & d_reader("tb1_J101002") & """", ""))
+                    buf &= "," & If(IsDBNull(d_reader("tb1_J101002")), "", If(d_reader("tb1_J101002") <> "", """" & Replace(d_reader("tb1_J101002"), """", """""") & """", ""))
                     buf &= "," & d_reader("tb1_J101102")
                     buf &= "," & d_reader("tb1_J101202")
                     buf &= "," & d_reader("tb1_J101302")
@@ -715,7 +715,7 @@ Partial Public Class FPDCLASSjcsv
                     buf &= "," & d_reader("tb1_J101802")
                     buf &= "," & d_reader("tb1_J101902")
 
-                    buf &= "," & If(IsDBNull(d_reader("tb1_J101003")), "", If(d_reader("tb1_J101003") <> "", """" & d_reader("tb1_J101003") & """", ""))
+                    buf &= "," & If(IsDBNull(d_reader("tb1_J101003")), "", If(d_reader("tb1_J101003") <> "", """" & Replace(d_reader("tb1_J101003"), """", """""") & """", ""))
                     buf &= "," & d_reader("tb1_J101103")
                     buf &= "," & d_reader("tb1_J101203")
                     buf &= "," & d_reader("tb1_J101303")
@@ -726,7 +726,7 @@ Partial Public Class FPDCLASSjcsv
                     buf &= "," & d_reader("tb1_J101803")
                     buf &= "," & d_reader("tb1_J101903")
 
-                    buf &= "," & If(IsDBNull(d_reader("tb1_J101004")), "", If(d_reader("tb1_J101004") <> "", """" & d_reader("tb1_J101004") & """", ""))
+                    buf &= "," & If(IsDBNull(d_reader("tb1_J101004")), "", If(d_reader("tb1_J101004") <> "", """" & Replace(d_reader("tb1_J101004"), """", """""") & """", ""))
                     buf &= "," & d_reader("tb1_J101104")
                     buf &= "," & d_reader("tb1_J101204")
                     buf &= "," & d_reader("tb1_J101304")
@@ -737,7 +737,7 @@ Partial Public Class FPDCLASSjcsv
                     buf &= "," & d_reader("tb1_J101804")
                     buf &= "," & d_reader("tb1_J101904")
 
-                    buf &= "," & If(IsDBNull(d_reader("tb1_J101005")), "", If(d_reader("tb1_J101005") <> "", """" & d_reader("tb1_J101005") & """", ""))
+                    buf &= "," & If(IsDBNull(d_reader("tb1_J101005")), "", If(d_reader("tb1_J101005") <> "", """" & Replace(d_reader("tb1_J101005"), """", """""") & """", ""))
                     buf &= "," & d_reader("tb1_J101105")
                     buf &= "," & d_reader("tb1_J101205")
                     buf &= "," & d_reader("tb1_J101305")
@@ -748,7 +748,7 @@ Partial Public Class FPDCLASSjcsv
                     buf &= "," & d_reader("tb1_J101805")
                     buf &= "," & d_reader("tb1_J101905")
 
-                    buf &= "," & If(IsDBNull(d_reader("tb1_J101006")), "", If(d_reader("tb1_J101006") <> "", """" & d_reader("tb1_J101006") & """", ""))
+                    buf &= "," & If(IsDBNull(d_reader("tb1_J101006")), "", If(d_reader("tb1_J101006") <> "", """" & Replace(d_reader("tb1_J101006"), """", """""") & """", ""))
                     buf &= "," & d_reader("tb1_J101106")
                     buf &= "," & d_reader("tb1_J101206")
                     buf &= "," & d_reader("tb1_J101306")
@@ -759,7 +759,7 @@ Partial Public Class FPDCLASSjcsv
                     buf &= "," & d_reader("tb1_J101806")
                     buf &= "," & d_reader("tb1_J101906")
 
-                    buf &= "," & If(IsDBNull(d_reader("tb1_J101007")), "", If(d_reader("tb1_J101007") <> "", """" & d_reader("tb1_J101007") & """", ""))
+                    buf &= "," & If(IsDBNull(d_reader("tb1_J101007")), "", If(d_reader("tb1_J101007") <> "", """" & Replace(d_reader("tb1_J101007"), """", """""") & """", ""))
                     buf &= "," & d_reader("tb1_J101107")
                     buf &= "," & d_reader("tb1_J101207")
                     buf &= "," & d_reader("tb1_J101307")
@@ -785,7 +785,7 @@ Partial Public Class FPDCLASSjcsv
 
                     ' The tb2 block uses the same per-group pattern as tb1: quoted text field,
                     ' plain fields, and field 7 cut to four decimals.
-                    buf &= "," & If(IsDBNull(d_reader("tb2_J201001")), "", If(d_reader("tb2_J201001") <> "", """" & d_reader("tb2_J201001") & """", ""))
+                    buf &= "," & If(IsDBNull(d_reader("tb2_J201001")), "", If(d_reader("tb2_J201001") <> "", """" & Replace(d_reader("tb2_J201001"), """", """""") & """", ""))
                     buf &= "," & d_reader("tb2_J201101")
                     buf &= "," & d_reader("tb2_J201201")
                     buf &= "," & d_reader("tb2_J201301")
@@ -796,7 +796,7 @@ Partial Public Class FPDCLASSjcsv
                     buf &= "," & d_reader("tb2_J201801")
                     buf &= "," & d_reader("tb2_J201901")
 
-                    buf &= "," & If(IsDBNull(d_reader("tb2_J201002")), "", If(d_reader("tb2_J201002") <> "", """" & d_reader("tb2_J201002") & """", ""))
+                    buf &= "," & If(IsDBNull(d_reader("tb2_J201002")), "", If(d_reader("tb2_J201002") <> "", """" & Replace(d_reader("tb2_J201002"), """", """""") & """", ""))
                     buf &= "," & d_reader("tb2_J201102")
                     buf &= "," & d_reader("tb2_J201202")
                     buf &= "," & d_reader("tb2_J201302")
@@ -807,7 +807,7 @@ Partial Public Class FPDCLASSjcsv
                     buf &= "," & d_reader("tb2_J201802")
                     buf &= "," & d_reader("tb2_J201902")
 
-                    buf &= "," & If(IsDBNull(d_reader("tb2_J201003")), "", If(d_reader("tb2_J201003") <> "", """" & d_reader("tb2_J201003") & """", ""))
+                    buf &= "," & If(IsDBNull(d_reader("tb2_J201003")), "", If(d_reader("tb2_J201003") <> "", """" & Replace(d_reader("tb2_J201003"), """", """""") & """", ""))
                     buf &= "," & d_reader("tb2_J201103")
                     buf &= "," & d_reader("tb2_J201203")
                     buf &= "," & d_reader("tb2_J201303")
@@ -818,7 +818,7 @@ Partial Public Class FPDCLASSjcsv
                     buf &= "," & d_reader("tb2_J201803")
                     buf &= "," & d_reader("tb2_J201903")
 
-                    buf &= "," & If(IsDBNull(d_reader("tb2_J201004")), "", If(d_reader("tb2_J201004") <> "", """" & d_reader("tb2_J201004") & """", ""))
+                    buf &= "," & If(IsDBNull(d_reader("tb2_J201004")), "", If(d_reader("tb2_J201004") <> "", """" & Replace(d_reader("tb2_J201004"), """", """""") & """", ""))
                     buf &= "," & d_reader("tb2_J201104")
                     buf &= "," & d_reader("tb2_J201204")
                     buf &= "," & d_reader("tb2_J201304")
@@ -829,7 +829,7 @@ Partial Public Class FPDCLASSjcsv
                     buf &= "," & d_reader("tb2_J201804")
                     buf &= "," & d_reader("tb2_J201904")
 
-                    buf &= "," & If(IsDBNull(d_reader("tb2_J201005")), "", If(d_reader("tb2_J201005") <> "", """" & d_reader("tb2_J201005") & """", ""))
+                    buf &= "," & If(IsDBNull(d_reader("tb2_J201005")), "", If(d_reader("tb2_J201005") <> "", """" & Replace(d_reader("tb2_J201005"), """", """""") & """", ""))
                     buf &= "," & d_reader("tb2_J201105")
                     buf &= "," & d_reader("tb2_J201205")
                     buf &= "," & d_reader("tb2_J201305")
@@ -840,7 +840,7 @@ Partial Public Class FPDCLASSjcsv
                     buf &= "," & d_reader("tb2_J201805")
                     buf &= "," & d_reader("tb2_J201905")
 
-                    buf &= "," & If(IsDBNull(d_reader("tb2_J201006")), "", If(d_reader("tb2_J201006") <> "", """" & d_reader("tb2_J201006") & """", ""))
+                    buf &= "," & If(IsDBNull(d_reader("tb2_J201006")), "", If(d_reader("tb2_J201006") <> "", """" & Replace(d_reader("tb2_J201006"), """", """""") & """", ""))
                     buf &= "," & d_reader("tb2_J201106")
                     buf &= "," & d_reader("tb2_J201206")
                     buf &= "," & d_reader("tb2_J201306")
@@ -851,7 +851,7 @@ Partial Public Class FPDCLASSjcsv
                     buf &= "," & d_reader("tb2_J201806")
                     buf &= "," & d_reader("tb2_J201906")
 
-                    buf &= "," & If(IsDBNull(d_reader("tb2_J201007")), "", If(d_reader("tb2_J201007") <> "", """" & d_reader("tb2_J201007") & """", ""))
+                    buf &= "," & If(IsDBNull(d_reader("tb2_J201007")), "", If(d_reader("tb2_J201007") <> "", """" & Replace(d_reader("tb2_J201007"), """", """""") & """", ""))
                     buf &= "," & d_reader("tb2_J201107")
                     buf &= "," & d_reader("tb2_J201207")
                     buf &= "," & d_reader("tb2_J201307")
@@ -875,7 +875,7 @@ Partial Public Class FPDCLASSjcsv
 
                     ' tb3 groups have nine fields and no field 6, so the four-decimal field 7
                     ' follows field 5 directly.
-                    buf &= "," & If(IsDBNull(d_reader("tb3_J301001")), "", If(d_reader("tb3_J301001") <> "", """" & d_reader("tb3_J301001") & """", ""))
+                    buf &= "," & If(IsDBNull(d_reader("tb3_J301001")), "", If(d_reader("tb3_J301001") <> "", """" & Replace(d_reader("tb3_J301001"), """", """""") & """", ""))
                     buf &= "," & d_reader("tb3_J301101")
                     buf &= "," & d_reader("tb3_J301201")
                     buf &= "," & d_reader("tb3_J301301")
@@ -885,7 +885,7 @@ Partial Public Class FPDCLASSjcsv
                     buf &= "," & d_reader("tb3_J301801")
                     buf &= "," & d_reader("tb3_J301901")
 
-                    buf &= "," & If(IsDBNull(d_reader("tb3_J301002")), "", If(d_reader("tb3_J301002") <> "", """" & d_reader("tb3_J301002") & """", ""))
+                    buf &= "," & If(IsDBNull(d_reader("tb3_J301002")), "", If(d_reader("tb3_J301002") <> "", """" & Replace(d_reader("tb3_J301002"), """", """""") & """", ""))
                     buf &= "," & d_reader("tb3_J301102")
                     buf &= "," & d_reader("tb3_J301202")
                     buf &= "," & d_reader("tb3_J301302")
@@ -895,7 +895,7 @@ Partial Public Class FPDCLASSjcsv
                     buf &= "," & d_reader("tb3_J301802")
                     buf &= "," & d_reader("tb3_J301902")
 
-                    buf &= "," & If(IsDBNull(d_reader("tb3_J301003")), "", If(d_reader("tb3_J301003") <> "", """" & d_reader("tb3_J301003") & """", ""))
+                    buf &= "," & If(IsDBNull(d_reader("tb3_J301003")), "", If(d_reader("tb3_J301003") <> "", """" & Replace(d_reader("tb3_J301003"), """", """""") & """", ""))
                     buf &= "," & d_reader("tb3_J301103")
                     buf &= "," & d_reader("tb3_J301203")
                     buf &= "," & d_reader("tb3_J301303")
@@ -905,7 +905,7 @@ Partial Public Class FPDCLASSjcsv
                     buf &= "," & d_reader("tb3_J301803")
                     buf &= "," & d_reader("tb3_J301903")
 
-                    buf &= "," & If(IsDBNull(d_reader("tb3_J301004")), "", If(d_reader("tb3_J301004") <> "", """" & d_reader("tb3_J301004") & """", ""))
+                    buf &= "," & If(IsDBNull(d_reader("tb3_J301004")), "", If(d_reader("tb3_J301004") <> "", """" & Replace(d_reader("tb3_J301004"), """", """""") & """", ""))
                     buf &= "," & d_reader("tb3_J301104")
                     buf &= "," & d_reader("tb3_J301204")
                     buf &= "," & d_reader("tb3_J301304")
@@ -915,7 +915,7 @@ Partial Public Class FPDCLASSjcsv
                     buf &= "," & d_reader("tb3_J301804")
                     buf &= "," & d_reader("tb3_J301904")
 
-                    buf &= "," & If(IsDBNull(d_reader("tb3_J301005")), "", If(d_reader("tb3_J301005") <> "", """" & d_reader("tb3_J301005") & """", ""))
+                    buf &= "," & If(IsDBNull(d_reader("tb3_J301005")), "", If(d_reader("tb3_J301005") <> "", """" & Replace(d_reader("tb3_J301005"), """", """""") & """", ""))
                     buf &= "," & d_reader("tb3_J301105")
                     buf &= "," & d_reader("tb3_J301205")
                     buf &= "," & d_reader("tb3_J301305")
@@ -925,7 +925,7 @@ Partial Public Class FPDCLASSjcsv
                     buf &= "," & d_reader("tb3_J301805")
                     buf &= "," & d_reader("tb3_J301905")
 
-                    buf &= "," & If(IsDBNull(d_reader("tb3_J301006")), "", If(d_reader("tb3_J301006") <> "", """" & d_reader("tb3_J301006") & """", ""))
+                    buf &= "," & If(IsDBNull(d_reader("tb3_J301006")), "", If(d_reader("tb3_J301006") <> "", """" & Replace(d_reader("tb3_J301006"), """", """""") & """", ""))
                     buf &= "," & d_reader("tb3_J301106")
                     buf &= "," & d_reader("tb3_J301206")
                     buf &= "," & d_reader("tb3_J301306")
@@ -935,7 +935,7 @@ Partial Public Class FPDCLASSjcsv
                     buf &= "," & d_reader("tb3_J301806")
                     buf &= "," & d_reader("tb3_J301906")
 
-                    buf &= "," & If(IsDBNull(d_reader("tb3_J301007")), "", If(d_reader("tb3_J301007") <> "", """" & d_reader("tb3_J301007") & """", ""))
+                    buf &= "," & If(IsDBNull(d_reader("tb3_J301007")), "", If(d_reader("tb3_J301007") <> "", """" & Replace(d_reader("tb3_J301007"), """", """""") & """", ""))
                     buf &= "," & d_reader("tb3_J301107")
                     buf &= "," & d_reader("tb3_J301207")
                     buf &= "," & d_reader("tb3_J301307")
@@ -956,7 +956,7 @@ Partial Public Class FPDCLASSjcsv
 
                     ' The tb4 block follows the tb3 layout: nine fields per group, with field 7
                     ' cut to four decimals.
-                    buf &= "," & If(IsDBNull(d_reader("tb4_J401001")), "", If(d_reader("tb4_J401001") <> "", """" & d_reader("tb4_J401001") & """", ""))
+                    buf &= "," & If(IsDBNull(d_reader("tb4_J401001")), "", If(d_reader("tb4_J401001") <> "", """" & Replace(d_reader("tb4_J401001"), """", """""") & """", ""))
                     buf &= "," & d_reader("tb4_J401101")
                     buf &= "," & d_reader("tb4_J401201")
                     buf &= "," & d_reader("tb4_J401301")
@@ -966,7 +966,7 @@ Partial Public Class FPDCLASSjcsv
                     buf &= "," & d_reader("tb4_J401801")
                     buf &= "," & d_reader("tb4_J401901")
 
-                    buf &= "," & If(IsDBNull(d_reader("tb4_J401002")), "", If(d_reader("tb4_J401002") <> "", """" & d_reader("tb4_J401002") & """", ""))
+                    buf &= "," & If(IsDBNull(d_reader("tb4_J401002")), "", If(d_reader("tb4_J401002") <> "", """" & Replace(d_reader("tb4_J401002"), """", """""") & """", ""))
                     buf &= "," & d_reader("tb4_J401102")
                     buf &= "," & d_reader("tb4_J401202")
                     buf &= "," & d_reader("tb4_J401302")
@@ -976,7 +976,7 @@ Partial Public Class FPDCLASSjcsv
                     buf &= "," & d_reader("tb4_J401802")
                     buf &= "," & d_reader("tb4_J401902")
 
-                    buf &= "," & If(IsDBNull(d_reader("tb4_J401003")), "", If(d_reader("tb4_J401003") <> "", """" & d_reader("tb4_J401003") & """", ""))
+                    buf &= "," & If(IsDBNull(d_reader("tb4_J401003")), "", If(d_reader("tb4_J401003") <> "", """" & Replace(d_reader("tb4_J401003"), """", """""") & """", ""))
                     buf &= "," & d_reader("tb4_J401103")
                     buf &= "," & d_reader("tb4_J401203")
                     buf &= "," & d_reader("tb4_J401303")
@@ -986,7 +986,7 @@ Partial Public Class FPDCLASSjcsv
                     buf &= "," & d_reader("tb4_J401803")
                     buf &= "," & d_reader("tb4_J401903")
 
-                    buf &= "," & If(IsDBNull(d_reader("tb4_J401004")), "", If(d_reader("tb4_J401004") <> "", """" & d_reader("tb4_J401004") & """", ""))
+                    buf &= "," & If(IsDBNull(d_reader("tb4_J401004")), "", If(d_reader("tb4_J401004") <> "", """" & Replace(d_reader("tb4_J401004"), """", """""") & """", ""))
                     buf &= "," & d_reader("tb4_J401104")
                     buf &= "," & d_reader("tb4_J401204")
                     buf &= "," & d_reader("tb4_J401304")
@@ -996,7 +996,7 @@ Partial Public Class FPDCLASSjcsv
                     buf &= "," & d_reader("tb4_J401804")
                     buf &= "," & d_reader("tb4_J401904")
 
-                    buf &= "," & If(IsDBNull(d_reader("tb4_J401005")), "", If(d_reader("tb4_J401005") <> "", """" & d_reader("tb4_J401005") & """", ""))
+                    buf &= "," & If(IsDBNull(d_reader("tb4_J401005")), "", If(d_reader("tb4_J401005") <> "", """" & Replace(d_reader("tb4_J401005"), """", """""") & """", ""))
                     buf &= "," & d_reader("tb4_J401105")
                     buf &= "," & d_reader("tb4_J401205")
                     buf &= "," & d_reader("tb4_J401305")
@@ -1006,7 +1006,7 @@ Partial Public Class FPDCLASSjcsv
                     buf &= "," & d_reader("tb4_J401805")
                     buf &= "," & d_reader("tb4_J401905")
 
-                    buf &= "," & If(IsDBNull(d_reader("tb4_J401006")), "", If(d_reader("tb4_J401006") <> "", """" & d_reader("tb4_J401006") & """", ""))
+                    buf &= "," & If(IsDBNull(d_reader("tb4_J401006")), "", If(d_reader("tb4_J401006") <> "", """" & Replace(d_reader("tb4_J401006"), """", """""") & """", ""))
                     buf &= "," & d_reader("tb4_J401106")
                     buf &= "," & d_reader("tb4_J401206")
                     buf &= "," & d_reader("tb4_J401306")
@@ -1016,7 +1016,7 @@ Partial Public Class FPDCLASSjcsv
                     buf &= "," & d_reader("tb4_J401806")
                     buf &= "," & d_reader("tb4_J401906")
 
-                    buf &= "," & If(IsDBNull(d_reader("tb4_J401007")), "", If(d_reader("tb4_J401007") <> "", """" & d_reader("tb4_J401007") & """", ""))
+                    buf &= "," & If(IsDBNull(d_reader("tb4_J401007")), "", If(d_reader("tb4_J401007") <> "", """" & Replace(d_reader("tb4_J401007"), """", """""") & """", ""))
                     buf &= "," & d_reader("tb4_J401107")
                     buf &= "," & d_reader("tb4_J401207")
                     buf &= "," & d_reader("tb4_J401307")

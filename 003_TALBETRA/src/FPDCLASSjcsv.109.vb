@@ -155,7 +155,7 @@ Partial Public Class FPDCLASSjcsv
                     ' An empty insurer name leaves the field empty and unquoted. A non-empty name
                     ' is quoted. Refer is called twice with the same condition, so both calls must
                     ' see the same data.
-                    wline &= "," & If(Refer("保険者マスタ", "HNM", "TCD=" & jyobjrs("tb1_TCD") & " AND " & "HCD" & "=" & jyobjrs("tb1_HCD")) <> "", Chr(34) & Refer("保険者マスタ", "HNM", "TCD=" & jyobjrs("tb1_TCD") & " AND " & "HCD" & "=" & jyobjrs("tb1_HCD")) & Chr(34), "") '保険者名
+                    wline &= "," & If(Refer("保険者マスタ", "HNM", "TCD=" & jyobjrs("tb1_TCD") & " AND " & "HCD" & "=" & jyobjrs("tb1_HCD")) <> "", Chr(34) & Replace(Refer("保険者マスタ", "HNM", "TCD=" & jyobjrs("tb1_TCD") & " AND " & "HCD" & "=" & jyobjrs("tb1_HCD")), Chr(34), Chr(34) & Chr(34)) & Chr(34), "") '保険者名
                     wline &= "," & jyobjrs("tb1_J0111")
                     wline &= "," & jyobjrs("tb1_J0121")
                     wline &= "," & jyobjrs("tb1_J0131")
@@ -356,7 +356,7 @@ EXEND:
                     ' JY09001CV.
                     wline &= Chr(34) & GetWareki2(jyobjrs("tb1_NENDO"), "ggJJ年度") & Chr(34) '年度
                     wline &= "," & Val(jyobjrs("tb1_HCD")).ToString("000") '保険者番号
-                    wline &= "," & If(Refer("保険者マスタ", "HNM", "TCD=" & jyobjrs("tb1_TCD") & " AND " & "HCD" & "=" & jyobjrs("tb1_HCD")) <> "", Chr(34) & Refer("保険者マスタ", "HNM", "TCD=" & jyobjrs("tb1_TCD") & " AND " & "HCD" & "=" & jyobjrs("tb1_HCD")) & Chr(34), "") '保険者名
+                    wline &= "," & If(Refer("保険者マスタ", "HNM", "TCD=" & jyobjrs("tb1_TCD") & " AND " & "HCD" & "=" & jyobjrs("tb1_HCD")) <> "", Chr(34) & Replace(Refer("保険者マスタ", "HNM", "TCD=" & jyobjrs("tb1_TCD") & " AND " & "HCD" & "=" & jyobjrs("tb1_HCD")), Chr(34), Chr(34) & Chr(34)) & Chr(34), "") '保険者名
                     wline &= "," & jyobjrs("tb1_J0211")
                     wline &= "," & jyobjrs("tb1_J0221")
                     wline &= "," & jyobjrs("tb1_J0231")

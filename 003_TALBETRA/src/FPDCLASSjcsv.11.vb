@@ -65,7 +65,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine = strLine & "," & Val(reader("tb1_HCD")).ToString("000")
                     ' The name is quoted only when the master returns one; otherwise the field
                     ' stays empty.
-                    strLine = strLine & "," & If(Refer("保険者マスタ", "HNM", CStr("TCD=" & reader("tb1_TCD") & " AND " & "HCD" & "=" & reader("tb1_HCD"))) <> "", """" & Refer("保険者マスタ", "HNM", CStr("TCD=" & reader("tb1_TCD") & " AND " & "HCD" & "=" & reader("tb1_HCD"))) & """", "")
+                    strLine = strLine & "," & If(Refer("保険者マスタ", "HNM", CStr("TCD=" & reader("tb1_TCD") & " AND " & "HCD" & "=" & reader("tb1_HCD"))) <> "", """" & Replace(Refer("保険者マスタ", "HNM", CStr("TCD=" & reader("tb1_TCD") & " AND " & "HCD" & "=" & reader("tb1_HCD"))), """", """""") & """", "")
                     strLine = CStr(strLine & "," & reader("tb1_J0011"))
                     strLine = CStr(strLine & "," & reader("tb1_J0012"))
                     strLine = CStr(strLine & "," & reader("tb1_J0021"))

@@ -131,7 +131,7 @@ Partial Public Class FPDCLASSjcsv
                     wstr = wstr & "," & Val(myReader1("tb1_HCD")).ToString("000")
                     ' The name is quoted only when the lookup returns text, and an empty name
                     ' leaves an empty field. The lookup runs twice for each row.
-                    wstr = wstr & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & myReader1("tb1_TCD") & " AND " & "HCD" & "=" & myReader1("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & myReader1("tb1_TCD") & " AND " & "HCD" & "=" & myReader1("tb1_HCD")) & """", "")
+                    wstr = wstr & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & myReader1("tb1_TCD") & " AND " & "HCD" & "=" & myReader1("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & myReader1("tb1_TCD") & " AND " & "HCD" & "=" & myReader1("tb1_HCD")), """", """""") & """", "")
 
                     wstr = wstr & "," & myReader1("tb1_J0111")
                     wstr = wstr & "," & myReader1("tb1_J0121")
@@ -290,7 +290,7 @@ Partial Public Class FPDCLASSjcsv
                     wstr = wstr & """" & GetWareki2(CStr(myReader1("tb1_NENDO")), "ggJJ年度") & """"
 
                     wstr = wstr & "," & Val(myReader1("tb1_HCD")).ToString("000")
-                    wstr = wstr & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & myReader1("tb1_TCD") & " AND " & "HCD" & "=" & myReader1("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & myReader1("tb1_TCD") & " AND " & "HCD" & "=" & myReader1("tb1_HCD")) & """", "")
+                    wstr = wstr & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & myReader1("tb1_TCD") & " AND " & "HCD" & "=" & myReader1("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & myReader1("tb1_TCD") & " AND " & "HCD" & "=" & myReader1("tb1_HCD")), """", """""") & """", "")
 
                     wstr = wstr & "," & myReader1("tb1_J0211")
                     wstr = wstr & "," & myReader1("tb1_J0221")

@@ -121,7 +121,7 @@ Partial Public Class FPDCLASSjcsv
                     strItem += "," & Val(RS.Item("tb1_HCD")).ToString("000")
                     ' The name is looked up twice. It is quoted only when non-empty; a missing
                     ' name leaves the field empty.
-                    strItem += "," & If(Refer("保険者マスタ", "HNM", "TCD=" & RS.Item("tb1_TCD") & " AND " & "HCD" & "=" & RS.Item("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & RS.Item("tb1_TCD") & " AND " & "HCD" & "=" & RS.Item("tb1_HCD")) & """", "")
+                    strItem += "," & If(Refer("保険者マスタ", "HNM", "TCD=" & RS.Item("tb1_TCD") & " AND " & "HCD" & "=" & RS.Item("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & RS.Item("tb1_TCD") & " AND " & "HCD" & "=" & RS.Item("tb1_HCD")), """", """""") & """", "")
 
                     strItem += "," & RS.Item("tb1_J0111")
                     strItem += "," & RS.Item("tb1_J0121")
@@ -292,7 +292,7 @@ Partial Public Class FPDCLASSjcsv
                     strItem = ""
                     strItem += """" & GetWareki2(CStr(RS.Item("tb1_NENDO")), "ggJJ年度") & """"
                     strItem += "," & Val(RS.Item("tb1_HCD")).ToString("000")
-                    strItem += "," & If(Refer("保険者マスタ", "HNM", "TCD=" & RS.Item("tb1_TCD") & " AND " & "HCD" & "=" & RS.Item("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & RS.Item("tb1_TCD") & " AND " & "HCD" & "=" & RS.Item("tb1_HCD")) & """", "")
+                    strItem += "," & If(Refer("保険者マスタ", "HNM", "TCD=" & RS.Item("tb1_TCD") & " AND " & "HCD" & "=" & RS.Item("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & RS.Item("tb1_TCD") & " AND " & "HCD" & "=" & RS.Item("tb1_HCD")), """", """""") & """", "")
 
                     strItem += "," & RS.Item("tb1_J0111")
                     strItem += "," & RS.Item("tb1_J0121")

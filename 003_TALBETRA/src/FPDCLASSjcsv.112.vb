@@ -406,7 +406,7 @@ Partial Public Class FPDCLASSjcsv
                     ' The insurer name is looked up with the row's own TCD and HCD. It is quoted
                     ' only when the lookup is not empty; otherwise the field is left empty, so the
                     ' column count stays the same.
-                    csv_body += "," & If(Refer("保険者マスタ", "HNM", "TCD=" & objcmd("tb1_TCD") & " AND " & "HCD" & "=" & objcmd("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & objcmd("tb1_TCD") & " AND " & "HCD" & "=" & objcmd("tb1_HCD")) & """", "")
+                    csv_body += "," & If(Refer("保険者マスタ", "HNM", "TCD=" & objcmd("tb1_TCD") & " AND " & "HCD" & "=" & objcmd("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & objcmd("tb1_TCD") & " AND " & "HCD" & "=" & objcmd("tb1_HCD")), """", """""") & """", "")
                     csv_body += "," & objcmd("tb1_J0111")
                     csv_body += "," & objcmd("tb1_J0112")
                     csv_body += "," & objcmd("tb1_J0113")

@@ -277,7 +277,7 @@ Partial Public Class FPDCLASSjcsv
                     ' Looks up the insurer name twice with the same key. The field is quoted only
                     ' when the name is non-empty, and an empty name leaves an empty, unquoted
                     ' field.
-                    strOUT &= "," & If(Refer("保険者マスタ", "HNM", "TCD=" & dr("tb1_TCD") & " AND " & "HCD" & "=" & dr("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & dr("tb1_TCD") & " AND " & "HCD" & "=" & dr("tb1_HCD")) & """", "")
+                    strOUT &= "," & If(Refer("保険者マスタ", "HNM", "TCD=" & dr("tb1_TCD") & " AND " & "HCD" & "=" & dr("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & dr("tb1_TCD") & " AND " & "HCD" & "=" & dr("tb1_HCD")), """", """""") & """", "")
                     strOUT &= "," & dr("tb1_J0111")
                     strOUT &= "," & dr("tb1_J0112")
                     strOUT &= "," & dr("tb1_J0113")

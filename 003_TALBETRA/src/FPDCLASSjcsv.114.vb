@@ -126,7 +126,7 @@ Partial Public Class FPDCLASSjcsv
                     ' "005".
                     S += "," & Val(RS("tb1_HCD")).ToString("000")
                     ' The name is quoted only when found; otherwise the field is left empty.
-                    S += "," & If(Refer("保険者マスタ", "HNM", "TCD=" & RS("tb1_TCD") & " AND " & "HCD" & "=" & RS("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & RS("tb1_TCD") & " AND " & "HCD" & "=" & RS("tb1_HCD")) & """", "")
+                    S += "," & If(Refer("保険者マスタ", "HNM", "TCD=" & RS("tb1_TCD") & " AND " & "HCD" & "=" & RS("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & RS("tb1_TCD") & " AND " & "HCD" & "=" & RS("tb1_HCD")), """", """""") & """", "")
                     S += "," & RS("tb1_J0111")
                     S += "," & RS("tb1_J0121")
                     S += "," & RS("tb1_J0131")

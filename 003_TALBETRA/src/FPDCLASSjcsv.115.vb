@@ -255,7 +255,7 @@ Partial Public Class FPDCLASSjcsv
                     strOUT += "," & Val(AccReader("tb1_HCD")).ToString("000")                                               '保険者番号
                     ' The name is looked up by TCD and HCD. It is quoted only when the lookup
                     ' returns text; an empty result leaves the field empty and unquoted.
-                    strOUT += "," & If(Refer("保険者マスタ", "HNM", "TCD=" & AccReader("tb1_TCD") & " AND " & "HCD" & "=" & AccReader("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & AccReader("tb1_TCD") & " AND " & "HCD" & "=" & AccReader("tb1_HCD")) & """", "")           '保険者名
+                    strOUT += "," & If(Refer("保険者マスタ", "HNM", "TCD=" & AccReader("tb1_TCD") & " AND " & "HCD" & "=" & AccReader("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & AccReader("tb1_TCD") & " AND " & "HCD" & "=" & AccReader("tb1_HCD")), """", """""") & """", "")           '保険者名
                     strOUT += "," & AccReader("tb1_J0211")                          'J0211
                     strOUT += "," & AccReader("tb1_J0212")                          'J0212
                     strOUT += "," & AccReader("tb1_J0213")                          'J0213

@@ -190,7 +190,7 @@ Partial Public Class FPDCLASSjcsv
                     tmp &= "," & Val(reader("tb1_HCD")).ToString("000")
                     ' The name is quoted only when the lookup finds one. With no name the field
                     ' stays empty, so the column count does not change.
-                    tmp &= "," & If(Refer("保険者マスタ", "HNM", "TCD=" & reader("tb1_TCD") & " AND " & "HCD" & "=" & reader("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & reader("tb1_TCD") & " AND " & "HCD" & "=" & reader("tb1_HCD")) & """", "")
+                    tmp &= "," & If(Refer("保険者マスタ", "HNM", "TCD=" & reader("tb1_TCD") & " AND " & "HCD" & "=" & reader("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & reader("tb1_TCD") & " AND " & "HCD" & "=" & reader("tb1_HCD")), """", """""") & """", "")
                     tmp &= "," & reader("tb1_J0211")
                     tmp &= "," & reader("tb1_J0212")
                     tmp &= "," & reader("tb1_J0213")

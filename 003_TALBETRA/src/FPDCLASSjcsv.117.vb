@@ -113,7 +113,7 @@ Partial Public Class FPDCLASSjcsv
                     '保険者番号
                     RecData &= "," & Val(R("tb1_HCD")).ToString("000")           '保険者番号
                     '保険者名
-                    RecData &= "," & If(Refer("保険者マスタ", "HNM", "TCD=" & R("tb1_TCD") & " AND " & "HCD" & "=" & R("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & R("tb1_TCD") & " AND " & "HCD" & "=" & R("tb1_HCD")) & """", "")  '保険者名
+                    RecData &= "," & If(Refer("保険者マスタ", "HNM", "TCD=" & R("tb1_TCD") & " AND " & "HCD" & "=" & R("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & R("tb1_TCD") & " AND " & "HCD" & "=" & R("tb1_HCD")), """", """""") & """", "")  '保険者名
                     ' Plain columns are written in the reader's default string form, unquoted and
                     ' unrounded. Only the 人／人 ratios get fixed precision.
                     RecData &= "," & R("tb1_J0211")     '納付金額（円）
@@ -285,7 +285,7 @@ Partial Public Class FPDCLASSjcsv
                     '保険者番号
                     RecData &= "," & Val(R("tb1_HCD")).ToString("000")           '保険者番号
                     '保険者名
-                    RecData &= "," & If(Refer("保険者マスタ", "HNM", "TCD=" & R("tb1_TCD") & " AND " & "HCD" & "=" & R("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & R("tb1_TCD") & " AND " & "HCD" & "=" & R("tb1_HCD")) & """", "")  '保険者名
+                    RecData &= "," & If(Refer("保険者マスタ", "HNM", "TCD=" & R("tb1_TCD") & " AND " & "HCD" & "=" & R("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & R("tb1_TCD") & " AND " & "HCD" & "=" & R("tb1_HCD")), """", """""") & """", "")  '保険者名
                     RecData &= "," & R("tb1_J0111")     '財政力指数（後期保険者支援分）
                     RecData &= "," & R("tb1_J0121")     '前期高齢者加入率
                     RecData &= "," & R("tb1_J0131")     '全国平均前期高齢者加入率との差

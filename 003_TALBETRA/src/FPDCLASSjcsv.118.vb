@@ -114,7 +114,7 @@ Partial Public Class FPDCLASSjcsv
                     ｓBuf = ""
                     ｓBuf &= """" & GetWareki2(rs("tb1_NENDO"), "ggJJ年度") & """"
                     ｓBuf &= "," & Val(rs("tb1_HCD")).ToString("000")
-                    ｓBuf &= "," & If(Refer("保険者マスタ", "HNM", "TCD=" & rs!tb1_TCD & " AND " & "HCD" & "=" & rs!tb1_HCD) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & rs!tb1_TCD & " AND " & "HCD" & "=" & rs!tb1_HCD) & """", "")
+                    ｓBuf &= "," & If(Refer("保険者マスタ", "HNM", "TCD=" & rs!tb1_TCD & " AND " & "HCD" & "=" & rs!tb1_HCD) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & rs!tb1_TCD & " AND " & "HCD" & "=" & rs!tb1_HCD), """", """""") & """", "")
                     ｓBuf &= "," & rs!tb1_J0211
                     ｓBuf &= "," & rs!tb1_J0221
                     ｓBuf &= "," & rs!tb1_J0231
@@ -280,7 +280,7 @@ Partial Public Class FPDCLASSjcsv
                     ｓBuf = ""
                     ｓBuf &= """" & GetWareki2(rs("tb1_NENDO"), "ggJJ年度") & """"
                     ｓBuf &= "," & Val(rs("tb1_HCD")).ToString("000")
-                    ｓBuf &= "," & If(Refer("保険者マスタ", "HNM", "TCD=" & rs!tb1_TCD & " AND " & "HCD" & "=" & rs!tb1_HCD) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & rs!tb1_TCD & " AND " & "HCD" & "=" & rs!tb1_HCD) & """", "")
+                    ｓBuf &= "," & If(Refer("保険者マスタ", "HNM", "TCD=" & rs!tb1_TCD & " AND " & "HCD" & "=" & rs!tb1_HCD) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & rs!tb1_TCD & " AND " & "HCD" & "=" & rs!tb1_HCD), """", """""") & """", "")
                     ｓBuf &= "," & rs!tb1_J0011
                     ｓBuf &= "," & rs!tb1_J0021
                     ｓBuf &= "," & rs!tb1_J0031

@@ -214,7 +214,7 @@ Partial Public Class FPDCLASSjcsv
                     wrStr = wrStr & "," & Val(sqlData("tb1_HCD")).ToString("000")
                     ' The name is looked up twice. An empty result leaves the field empty with no
                     ' quotes, and any other result is wrapped in double quotes.
-                    wrStr = wrStr & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & sqlData("tb1_TCD") & " AND " & "HCD" & "=" & sqlData("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & sqlData("tb1_TCD") & " AND " & "HCD" & "=" & sqlData("tb1_HCD")) & """", "")
+                    wrStr = wrStr & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & sqlData("tb1_TCD") & " AND " & "HCD" & "=" & sqlData("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & sqlData("tb1_TCD") & " AND " & "HCD" & "=" & sqlData("tb1_HCD")), """", """""") & """", "")
                     wrStr = wrStr & "," & sqlData("tb1_J0011")
                     wrStr = wrStr & "," & sqlData("tb1_J0012")
                     wrStr = wrStr & "," & sqlData("tb1_J0013")

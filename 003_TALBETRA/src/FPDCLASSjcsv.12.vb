@@ -172,7 +172,7 @@ Partial Public Class FPDCLASSjcsv
                     RecData = RecData & "," & Val(DR("tb1_HCD")).ToString("000")
                     ' The name is quoted only when the lookup returns text; otherwise the field is
                     ' left empty. The lookup runs twice per row.
-                    RecData = RecData & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & DR("tb1_TCD") & " AND " & "HCD" & "=" & DR("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & DR("tb1_TCD") & " AND " & "HCD" & "=" & DR("tb1_HCD")) & """", "")
+                    RecData = RecData & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & DR("tb1_TCD") & " AND " & "HCD" & "=" & DR("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & DR("tb1_TCD") & " AND " & "HCD" & "=" & DR("tb1_HCD")), """", """""") & """", "")
                     ' The figures are written unquoted, unlike the year and the name.
                     RecData = RecData & "," & DR("tb1_J0011")
                     RecData = RecData & "," & DR("tb1_J0012")

@@ -166,7 +166,7 @@ Partial Public Class FPDCLASSjcsv
                     buf = buf & "," & Val(FcReader("tb1_HCD")).ToString("000")
                     ' The name is looked up twice per row. An empty lookup leaves the field empty
                     ' and unquoted; otherwise the name is wrapped in double quotes.
-                    buf = buf & "," & If(Refer("保険者マスタ", "HNM", CStr("TCD=" & FcReader("tb1_TCD") & " AND " & "HCD" & "=" & FcReader("tb1_HCD"))) <> "", """" & Refer("保険者マスタ", "HNM", CStr("TCD=" & FcReader("tb1_TCD") & " AND " & "HCD" & "=" & FcReader("tb1_HCD"))) & """", "")
+                    buf = buf & "," & If(Refer("保険者マスタ", "HNM", CStr("TCD=" & FcReader("tb1_TCD") & " AND " & "HCD" & "=" & FcReader("tb1_HCD"))) <> "", """" & Replace(Refer("保険者マスタ", "HNM", CStr("TCD=" & FcReader("tb1_TCD") & " AND " & "HCD" & "=" & FcReader("tb1_HCD"))), """", """""") & """", "")
 
                     buf &= "," & FcReader("tb1_J0091")
                     buf &= "," & FcReader("tb1_J0092")
@@ -395,7 +395,7 @@ Partial Public Class FPDCLASSjcsv
                     ' Same three-digit unquoted form as the header's 保険者番号 column, for example 305
                     ' stays 305.
                     buf = buf & "," & Val(FcReader("tb1_HCD")).ToString("000")
-                    buf = buf & "," & If(Refer("保険者マスタ", "HNM", CStr("TCD=" & FcReader("tb1_TCD") & " AND " & "HCD" & "=" & FcReader("tb1_HCD"))) <> "", """" & Refer("保険者マスタ", "HNM", CStr("TCD=" & FcReader("tb1_TCD") & " AND " & "HCD" & "=" & FcReader("tb1_HCD"))) & """", "")
+                    buf = buf & "," & If(Refer("保険者マスタ", "HNM", CStr("TCD=" & FcReader("tb1_TCD") & " AND " & "HCD" & "=" & FcReader("tb1_HCD"))) <> "", """" & Replace(Refer("保険者マスタ", "HNM", CStr("TCD=" & FcReader("tb1_TCD") & " AND " & "HCD" & "=" & FcReader("tb1_HCD"))), """", """""") & """", "")
 
                     buf &= "," & FcReader("tb1_J0011")
                     buf &= "," & FcReader("tb1_J0012")

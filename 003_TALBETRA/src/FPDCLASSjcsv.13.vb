@@ -454,7 +454,7 @@ Partial Public Class FPDCLASSjcsv
                     ' The insurer name is quoted only when the lookup returns text. A missing name
                     ' leaves an empty field, so the column count stays the same. The lookup runs
                     ' twice per row, once to test and once to write.
-                    CSV &= "," & If(Refer("保険者マスタ", "HNM", "TCD=" & MR.Item("tb1_TCD") & " AND " & "HCD" & "=" & MR.Item("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & MR.Item("tb1_TCD") & " AND " & "HCD" & "=" & MR.Item("tb1_HCD")) & """", "")
+                    CSV &= "," & If(Refer("保険者マスタ", "HNM", "TCD=" & MR.Item("tb1_TCD") & " AND " & "HCD" & "=" & MR.Item("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & MR.Item("tb1_TCD") & " AND " & "HCD" & "=" & MR.Item("tb1_HCD")), """", """""") & """", "")
                     ' Statistic values are written unquoted, as the reader returns them.
                     CSV &= "," & MR.Item("tb1_J1011")
                     CSV &= "," & MR.Item("tb1_J1012")

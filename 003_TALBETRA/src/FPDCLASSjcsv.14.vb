@@ -141,7 +141,7 @@ Partial Public Class FPDCLASSjcsv
                     ' The insurer name is quoted only when it is found; otherwise the column is
                     ' left empty.
                     cVar &= "," & If(Refer("保険者マスタ", "HNM", "TCD=" & objReader("tb1_TCD") & " AND " & "HCD" & "=" & objReader("tb1_HCD")) <> "",
-                        """" & Refer("保険者マスタ", "HNM", "TCD=" & objReader("tb1_TCD") & " AND " & "HCD" & "=" & objReader("tb1_HCD")) & """", "")
+                        """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & objReader("tb1_TCD") & " AND " & "HCD" & "=" & objReader("tb1_HCD")), """", """""") & """", "")
                     cVar &= "," & objReader("tb1_J1014")
                     cVar &= "," & objReader("tb1_J1015")
                     cVar &= "," & objReader("tb1_J1016")

@@ -427,7 +427,7 @@ Partial Public Class FPDCLASSjcsv
                     ' The name lookup runs twice when a name is found: once for the test and once
                     ' for the value. Both calls must be kept identical. A non-empty name is
                     ' quoted, and an empty result leaves the field blank with no quotes.
-                    csv += "," & If(Refer("保険者マスタ", "HNM", "TCD=" & objNwRs1("tb1_TCD") & " AND " & "HCD" & "=" & objNwRs1("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & objNwRs1("tb1_TCD") & " AND " & "HCD" & "=" & objNwRs1("tb1_HCD")) & """", "")
+                    csv += "," & If(Refer("保険者マスタ", "HNM", "TCD=" & objNwRs1("tb1_TCD") & " AND " & "HCD" & "=" & objNwRs1("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & objNwRs1("tb1_TCD") & " AND " & "HCD" & "=" & objNwRs1("tb1_HCD")), """", """""") & """", "")
                     csv += "," & objNwRs1("tb1_J1011")
                     csv += "," & objNwRs1("tb1_J1012")
                     csv += "," & objNwRs1("tb1_J1013")

@@ -136,7 +136,7 @@ Partial Public Class FPDCLASSjcsv
                     ' The name is quoted only when found. A missing name leaves the field empty
                     ' rather than "".
                     strW = strW & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & R1("tb1_TCD") & " AND " & "HCD" & "=" & R1("tb1_HCD")) <> "",
-                                            """" & Refer("保険者マスタ", "HNM", "TCD=" & R1("tb1_TCD") & " AND " & "HCD" & "=" & R1("tb1_HCD")) & """", "")
+                                            """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & R1("tb1_TCD") & " AND " & "HCD" & "=" & R1("tb1_HCD")), """", """""") & """", "")
 
                     strW = strW & "," & R1("tb1_J0011")
                     strW = strW & "," & R1("tb1_J0012")

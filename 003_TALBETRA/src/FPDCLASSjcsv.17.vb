@@ -203,7 +203,7 @@ Partial Public Class FPDCLASSjcsv
                     cP = cP & "," & Val(DR("tb1_HCD")).ToString("000")
                     ' An insurer with no name in 保険者マスタ gets an empty, unquoted field, which keeps
                     ' the column count unchanged.
-                    cP = cP & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & DR("tb1_TCD") & " AND " & "HCD" & "=" & DR("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & DR("tb1_TCD") & " AND " & "HCD" & "=" & DR("tb1_HCD")) & """", "")
+                    cP = cP & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & DR("tb1_TCD") & " AND " & "HCD" & "=" & DR("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & DR("tb1_TCD") & " AND " & "HCD" & "=" & DR("tb1_HCD")), """", """""") & """", "")
 
                     ' Statistic values are written as returned, without quotes.
                     cP = cP & "," & DR("tb1_J0011")

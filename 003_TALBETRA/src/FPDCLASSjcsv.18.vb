@@ -138,7 +138,7 @@ Partial Public Class FPDCLASSjcsv
                     strWrite = strWrite & "," & Val(rs("tb1_HCD")).ToString("000")
                     ' The name is quoted only when the lookup returns text; otherwise the field is
                     ' left empty.
-                    strWrite = strWrite & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & rs("tb1_TCD") & " AND " & "HCD" & "=" & rs("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & rs("tb1_TCD") & " AND " & "HCD" & "=" & rs("tb1_HCD")) & """", "")
+                    strWrite = strWrite & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & rs("tb1_TCD") & " AND " & "HCD" & "=" & rs("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & rs("tb1_TCD") & " AND " & "HCD" & "=" & rs("tb1_HCD")), """", """""") & """", "")
                     strWrite = strWrite & "," & rs("tb1_J0061")
                     strWrite = strWrite & "," & rs("tb1_J0062")
                     strWrite = strWrite & "," & rs("tb1_J0063")

@@ -198,7 +198,7 @@ Partial Public Class FPDCLASSjcsv
                     ' The name is quoted only when the lookup returns text. An empty lookup leaves
                     ' the field blank, not "".
                     LINE &= "," & _
-                            If(Refer("保険者マスタ", "HNM", "TCD=" & DB_READER("tb1_TCD") & " AND " & "HCD" & "=" & DB_READER("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & DB_READER("tb1_TCD") & " AND " & "HCD" & "=" & DB_READER("tb1_HCD")) & """", "")
+                            If(Refer("保険者マスタ", "HNM", "TCD=" & DB_READER("tb1_TCD") & " AND " & "HCD" & "=" & DB_READER("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & DB_READER("tb1_TCD") & " AND " & "HCD" & "=" & DB_READER("tb1_HCD")), """", """""") & """", "")
                     LINE &= "," & _
                             DB_READER("tb1_J0021")
                     LINE &= "," & _

@@ -261,7 +261,7 @@ Partial Public Class FPDCLASSjcsv
                     ' IIf evaluates every argument, so Refer runs twice per row whatever its
                     ' result. A non-empty name is wrapped in quotes. An empty one leaves a bare
                     ' empty field, so the column count still holds.
-                    sBody = sBody & "," & IIf(Refer("保険者マスタ", "HNM", "TCD=" & dRead("tb1_TCD") & " AND " & "HCD" & "=" & dRead("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & dRead("tb1_TCD") & " AND " & "HCD" & "=" & dRead("tb1_HCD")) & """", "")
+                    sBody = sBody & "," & IIf(Refer("保険者マスタ", "HNM", "TCD=" & dRead("tb1_TCD") & " AND " & "HCD" & "=" & dRead("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & dRead("tb1_TCD") & " AND " & "HCD" & "=" & dRead("tb1_HCD")), """", """""") & """", "")
 
                     ' Statistic values are written unquoted, as returned by the reader.
                     sBody = sBody & "," & dRead("tb1_J0011")

@@ -237,7 +237,7 @@ Partial Public Class FPDCLASSjcsv
                     strOUT &= "," & Val(dtOdbcReader("tb1_HCD")).ToString("000")
                     ' The name is quoted only when the lookup returns text. A missing name gives
                     ' an empty field.
-                    strOUT &= "," & If(Refer("保険者マスタ", "HNM", "TCD=" & dtOdbcReader("tb1_TCD") & " AND " & "HCD" & "=" & dtOdbcReader("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & dtOdbcReader("tb1_TCD") & " AND " & "HCD" & "=" & dtOdbcReader("tb1_HCD")) & """", "")
+                    strOUT &= "," & If(Refer("保険者マスタ", "HNM", "TCD=" & dtOdbcReader("tb1_TCD") & " AND " & "HCD" & "=" & dtOdbcReader("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & dtOdbcReader("tb1_TCD") & " AND " & "HCD" & "=" & dtOdbcReader("tb1_HCD")), """", """""") & """", "")
                     ' Figures are written unquoted and unformatted. A NULL becomes an empty field
                     ' through VB string concatenation.
                     strOUT &= "," & dtOdbcReader("tb1_J0011")

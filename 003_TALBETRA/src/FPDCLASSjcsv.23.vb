@@ -227,7 +227,7 @@ Partial Public Class FPDCLASSjcsv
                     strJS = strJS & "," & Val(DR("tb1_HCD")).ToString("000")
                     ' The name is looked up twice with the same condition. It is quoted only when
                     ' the lookup returns text, so an insurer with no name gets an empty field.
-                    strJS = strJS & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & DR("tb1_TCD") & " AND " & "HCD" & "=" & DR("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & DR("tb1_TCD") & " AND " & "HCD" & "=" & DR("tb1_HCD")) & """", "")
+                    strJS = strJS & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & DR("tb1_TCD") & " AND " & "HCD" & "=" & DR("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & DR("tb1_TCD") & " AND " & "HCD" & "=" & DR("tb1_HCD")), """", """""") & """", "")
                     ' J values are written unquoted. A database null concatenates as an empty
                     ' field.
                     strJS = strJS & "," & DR("tb1_J0011")

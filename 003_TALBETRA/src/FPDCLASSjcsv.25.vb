@@ -165,7 +165,7 @@ Partial Public Class FPDCLASSjcsv
                     ' The name is quoted only when the lookup returns text. A missing insurer
                     ' gives an empty field, so the column count stays the same. The lookup runs
                     ' twice per row.
-                    buf += "," & If(Refer("保険者マスタ", "HNM", "TCD=" & LORDT("tb1_TCD") & " AND " & "HCD" & "=" & LORDT("tb1_HCD")) <> "", """" & (Refer("保険者マスタ", "HNM", "TCD=" & LORDT("tb1_TCD") & " AND " & "HCD" & "=" & LORDT("tb1_HCD"))) & """", "")
+                    buf += "," & If(Refer("保険者マスタ", "HNM", "TCD=" & LORDT("tb1_TCD") & " AND " & "HCD" & "=" & LORDT("tb1_HCD")) <> "", """" & Replace((Refer("保険者マスタ", "HNM", "TCD=" & LORDT("tb1_TCD") & " AND " & "HCD" & "=" & LORDT("tb1_HCD"))), """", """""") & """", "")
 
                     ' Rate values are written unquoted, in the same order as the header.
                     buf += "," & LORDT("tb1_J0011")
@@ -376,7 +376,7 @@ Partial Public Class FPDCLASSjcsv
 
                     buf += """" & GetWareki2(LORDT("tb1_NENDO"), "ggJJ年度") & """"
                     buf += "," & Val(LORDT("tb1_HCD")).ToString("000")
-                    buf += "," & If(Refer("保険者マスタ", "HNM", "TCD=" & LORDT("tb1_TCD") & " AND " & "HCD" & "=" & LORDT("tb1_HCD")) <> "", """" & (Refer("保険者マスタ", "HNM", "TCD=" & LORDT("tb1_TCD") & " AND " & "HCD" & "=" & LORDT("tb1_HCD"))) & """", "")
+                    buf += "," & If(Refer("保険者マスタ", "HNM", "TCD=" & LORDT("tb1_TCD") & " AND " & "HCD" & "=" & LORDT("tb1_HCD")) <> "", """" & Replace((Refer("保険者マスタ", "HNM", "TCD=" & LORDT("tb1_TCD") & " AND " & "HCD" & "=" & LORDT("tb1_HCD"))), """", """""") & """", "")
 
                     buf += "," & LORDT("tb1_J0011")
                     buf += "," & LORDT("tb1_J0012")

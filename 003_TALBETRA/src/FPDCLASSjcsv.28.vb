@@ -268,48 +268,48 @@ Partial Public Class FPDCLASSjcsv
                     ' The name lookup runs twice with the same criteria: once to test for empty
                     ' and once to write. It is quoted only when non-empty, otherwise the field
                     ' stays empty.
-                    swork &= "," & If(Refer("保険者マスタ", "HNM", "TCD=" & dbRD("tb1_TCD") & " AND " & "HCD" & "=" & dbRD("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & dbRD("tb1_TCD") & " AND " & "HCD" & "=" & dbRD("tb1_HCD")) & """", "")
+                    swork &= "," & If(Refer("保険者マスタ", "HNM", "TCD=" & dbRD("tb1_TCD") & " AND " & "HCD" & "=" & dbRD("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & dbRD("tb1_TCD") & " AND " & "HCD" & "=" & dbRD("tb1_HCD")), """", """""") & """", "")
 
                     swork &= "," & dbRD("tb1_J2021")
                     swork &= "," & dbRD("tb1_J2031")
                     ' Text figures are quoted only when non-empty, so a missing value leaves an
                     ' empty field rather than "".
-                    swork &= "," & If(dbRD("tb1_J204001") <> "", """" & dbRD("tb1_J204001") & """", "") 'J2040
+                    swork &= "," & If(dbRD("tb1_J204001") <> "", """" & Replace(dbRD("tb1_J204001"), """", """""") & """", "") 'J2040
                     swork &= "," & dbRD("tb1_J204101") 'J2041
                     ' Fix cuts to four decimals toward zero and does not round. For example
                     ' 12.34569 gives "12.3456" and -0.00005 gives "0.0000". Decimal.Parse uses the
                     ' current culture and throws on text it cannot parse, which ends the export.
                     swork &= "," & (Fix(Decimal.Parse(dbRD("tb1_J204401")) * 10000) / 10000).ToString("0.0000") 'J2044
                     swork &= "," & dbRD("tb1_J204501") 'J2045
-                    swork &= "," & If(dbRD("tb1_J204002") <> "", """" & dbRD("tb1_J204002") & """", "") 'J2050
+                    swork &= "," & If(dbRD("tb1_J204002") <> "", """" & Replace(dbRD("tb1_J204002"), """", """""") & """", "") 'J2050
                     swork &= "," & dbRD("tb1_J204102") 'J2051
                     swork &= "," & (Fix(Decimal.Parse(dbRD("tb1_J204402")) * 10000) / 10000).ToString("0.0000") 'J2054
                     swork &= "," & dbRD("tb1_J204502") 'J2055
-                    swork &= "," & If(dbRD("tb1_J204003") <> "", """" & dbRD("tb1_J204003") & """", "") 'J2060
+                    swork &= "," & If(dbRD("tb1_J204003") <> "", """" & Replace(dbRD("tb1_J204003"), """", """""") & """", "") 'J2060
                     swork &= "," & dbRD("tb1_J204103") 'J2061
                     swork &= "," & (Fix(Decimal.Parse(dbRD("tb1_J204403")) * 10000) / 10000).ToString("0.0000") 'J2064
                     swork &= "," & dbRD("tb1_J204503") 'J2065
-                    swork &= "," & If(dbRD("tb1_J204004") <> "", """" & dbRD("tb1_J204004") & """", "") 'J2070
+                    swork &= "," & If(dbRD("tb1_J204004") <> "", """" & Replace(dbRD("tb1_J204004"), """", """""") & """", "") 'J2070
                     swork &= "," & dbRD("tb1_J204104") 'J2071
                     swork &= "," & (Fix(Decimal.Parse(dbRD("tb1_J204404")) * 10000) / 10000).ToString("0.0000") 'J2074
                     swork &= "," & dbRD("tb1_J204504") 'J2075
-                    swork &= "," & If(dbRD("tb1_J204005") <> "", """" & dbRD("tb1_J204005") & """", "") 'J2080
+                    swork &= "," & If(dbRD("tb1_J204005") <> "", """" & Replace(dbRD("tb1_J204005"), """", """""") & """", "") 'J2080
                     swork &= "," & dbRD("tb1_J204105") 'J2081
                     swork &= "," & (Fix(Decimal.Parse(dbRD("tb1_J204405")) * 10000) / 10000).ToString("0.0000") 'J2084
                     swork &= "," & dbRD("tb1_J204505") 'J2085
-                    swork &= "," & If(dbRD("tb1_J204006") <> "", """" & dbRD("tb1_J204006") & """", "") 'J2090
+                    swork &= "," & If(dbRD("tb1_J204006") <> "", """" & Replace(dbRD("tb1_J204006"), """", """""") & """", "") 'J2090
                     swork &= "," & dbRD("tb1_J204106") 'J2091
                     swork &= "," & (Fix(Decimal.Parse(dbRD("tb1_J204406")) * 10000) / 10000).ToString("0.0000") 'J2094
                     swork &= "," & dbRD("tb1_J204506") 'J2095
-                    swork &= "," & If(dbRD("tb1_J204007") <> "", """" & dbRD("tb1_J204007") & """", "") 'J2100
+                    swork &= "," & If(dbRD("tb1_J204007") <> "", """" & Replace(dbRD("tb1_J204007"), """", """""") & """", "") 'J2100
                     swork &= "," & dbRD("tb1_J204107") 'J2101
                     swork &= "," & (Fix(Decimal.Parse(dbRD("tb1_J204407")) * 10000) / 10000).ToString("0.0000") 'J2104
                     swork &= "," & dbRD("tb1_J204507") 'J2105
-                    swork &= "," & If(dbRD("tb1_J204008") <> "", """" & dbRD("tb1_J204008") & """", "") 'J2110
+                    swork &= "," & If(dbRD("tb1_J204008") <> "", """" & Replace(dbRD("tb1_J204008"), """", """""") & """", "") 'J2110
                     swork &= "," & dbRD("tb1_J204108") 'J2111
                     swork &= "," & (Fix(Decimal.Parse(dbRD("tb1_J204408")) * 10000) / 10000).ToString("0.0000") 'J2114
                     swork &= "," & dbRD("tb1_J204508") 'J2115
-                    swork &= "," & If(dbRD("tb1_J204009") <> "", """" & dbRD("tb1_J204009") & """", "") 'J2120
+                    swork &= "," & If(dbRD("tb1_J204009") <> "", """" & Replace(dbRD("tb1_J204009"), """", """""") & """", "") 'J2120
                     swork &= "," & dbRD("tb1_J204109") 'J2121
                     swork &= "," & (Fix(Decimal.Parse(dbRD("tb1_J204409")) * 10000) / 10000).ToString("0.0000") 'J2124
                     swork &= "," & dbRD("tb1_J204509") 'J2125
@@ -321,39 +321,39 @@ Partial Public Class FPDCLASSjcsv
                     '国保系
                     swork &= "," & dbRD("tb2_J3021")
                     swork &= "," & dbRD("tb2_J3031")
-                    swork &= "," & If(dbRD("tb2_J304001") <> "", """" & dbRD("tb2_J304001") & """", "") 'J3040
+                    swork &= "," & If(dbRD("tb2_J304001") <> "", """" & Replace(dbRD("tb2_J304001"), """", """""") & """", "") 'J3040
                     swork &= "," & dbRD("tb2_J304101") 'J3041
                     swork &= "," & (Fix(Decimal.Parse(dbRD("tb2_J304401")) * 10000) / 10000).ToString("0.0000") 'J3044
                     swork &= "," & dbRD("tb2_J304501") 'J3045
-                    swork &= "," & If(dbRD("tb2_J304002") <> "", """" & dbRD("tb2_J304002") & """", "") 'J3050
+                    swork &= "," & If(dbRD("tb2_J304002") <> "", """" & Replace(dbRD("tb2_J304002"), """", """""") & """", "") 'J3050
                     swork &= "," & dbRD("tb2_J304102") 'J3051
                     swork &= "," & (Fix(Decimal.Parse(dbRD("tb2_J304402")) * 10000) / 10000).ToString("0.0000") 'J3054
                     swork &= "," & dbRD("tb2_J304502") 'J3055
-                    swork &= "," & If(dbRD("tb2_J304003") <> "", """" & dbRD("tb2_J304003") & """", "") 'J3060
+                    swork &= "," & If(dbRD("tb2_J304003") <> "", """" & Replace(dbRD("tb2_J304003"), """", """""") & """", "") 'J3060
                     swork &= "," & dbRD("tb2_J304103") 'J3061
                     swork &= "," & (Fix(Decimal.Parse(dbRD("tb2_J304403")) * 10000) / 10000).ToString("0.0000") 'J3064
                     swork &= "," & dbRD("tb2_J304503") 'J3065
-                    swork &= "," & If(dbRD("tb2_J304004") <> "", """" & dbRD("tb2_J304004") & """", "") 'J3070
+                    swork &= "," & If(dbRD("tb2_J304004") <> "", """" & Replace(dbRD("tb2_J304004"), """", """""") & """", "") 'J3070
                     swork &= "," & dbRD("tb2_J304104") 'J3071
                     swork &= "," & (Fix(Decimal.Parse(dbRD("tb2_J304404")) * 10000) / 10000).ToString("0.0000") 'J3074
                     swork &= "," & dbRD("tb2_J304504") 'J3075
-                    swork &= "," & If(dbRD("tb2_J304005") <> "", """" & dbRD("tb2_J304005") & """", "") 'J3080
+                    swork &= "," & If(dbRD("tb2_J304005") <> "", """" & Replace(dbRD("tb2_J304005"), """", """""") & """", "") 'J3080
                     swork &= "," & dbRD("tb2_J304105") 'J3081
                     swork &= "," & (Fix(Decimal.Parse(dbRD("tb2_J304405")) * 10000) / 10000).ToString("0.0000") 'J3084
                     swork &= "," & dbRD("tb2_J304505") 'J3085
-                    swork &= "," & If(dbRD("tb2_J304006") <> "", """" & dbRD("tb2_J304006") & """", "") 'J3090
+                    swork &= "," & If(dbRD("tb2_J304006") <> "", """" & Replace(dbRD("tb2_J304006"), """", """""") & """", "") 'J3090
                     swork &= "," & dbRD("tb2_J304106") 'J3091
                     swork &= "," & (Fix(Decimal.Parse(dbRD("tb2_J304406")) * 10000) / 10000).ToString("0.0000") 'J3094
                     swork &= "," & dbRD("tb2_J304506") 'J3095
-                    swork &= "," & If(dbRD("tb2_J304007") <> "", """" & dbRD("tb2_J304007") & """", "") 'J3100
+                    swork &= "," & If(dbRD("tb2_J304007") <> "", """" & Replace(dbRD("tb2_J304007"), """", """""") & """", "") 'J3100
                     swork &= "," & dbRD("tb2_J304107") 'J3101
                     swork &= "," & (Fix(Decimal.Parse(dbRD("tb2_J304407")) * 10000) / 10000).ToString("0.0000") 'J3104
                     swork &= "," & dbRD("tb2_J304507") 'J3105
-                    swork &= "," & If(dbRD("tb2_J304008") <> "", """" & dbRD("tb2_J304008") & """", "") 'J3110
+                    swork &= "," & If(dbRD("tb2_J304008") <> "", """" & Replace(dbRD("tb2_J304008"), """", """""") & """", "") 'J3110
                     swork &= "," & dbRD("tb2_J304108") 'J3111
                     swork &= "," & (Fix(Decimal.Parse(dbRD("tb2_J304408")) * 10000) / 10000).ToString("0.0000") 'J3114
                     swork &= "," & dbRD("tb2_J304508") 'J3115
-                    swork &= "," & If(dbRD("tb2_J304009") <> "", """" & dbRD("tb2_J304009") & """", "") 'J3120
+                    swork &= "," & If(dbRD("tb2_J304009") <> "", """" & Replace(dbRD("tb2_J304009"), """", """""") & """", "") 'J3120
                     swork &= "," & dbRD("tb2_J304109") 'J3121
                     swork &= "," & (Fix(Decimal.Parse(dbRD("tb2_J304409")) * 10000) / 10000).ToString("0.0000") 'J3124
                     swork &= "," & dbRD("tb2_J304509") 'J3125

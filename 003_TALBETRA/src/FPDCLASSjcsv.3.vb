@@ -582,7 +582,7 @@ Partial Public Class FPDCLASSjcsv
                     ' field, which keeps the column count unchanged. The condition uses TCD and
                     ' HCD from the current row, not the parameters, so each insurer's own name is
                     ' looked up when g選択 is 1.
-                    strL += "," & If(Refer("保険者マスタ", "HNM", "TCD=" & tbl("tb1_TCD") & " AND " & "HCD" & "=" & tbl("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & tbl("tb1_TCD") & " AND " & "HCD" & "=" & tbl("tb1_HCD")) & """", "")
+                    strL += "," & If(Refer("保険者マスタ", "HNM", "TCD=" & tbl("tb1_TCD") & " AND " & "HCD" & "=" & tbl("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & tbl("tb1_TCD") & " AND " & "HCD" & "=" & tbl("tb1_HCD")), """", """""") & """", "")
                     ' The count columns are appended in exactly the SELECT order, each prefixed by
                     ' a comma. The row's field count must equal the header's.
                     strL += "," & tbl("tb1_J0011")

@@ -844,7 +844,7 @@ Partial Public Class FPDCLASSjcsv
                     ' Refer runs a second time with the same condition only when the first result
                     ' is non-empty. The name is then quoted, and a missing name leaves an empty
                     ' field. The TCD and HCD values are pasted into the condition unquoted.
-                    strWrite &= "," & If(Refer("保険者マスタ", "HNM", "TCD=" & OBJDR("tb1_TCD") & " AND " & "HCD" & "=" & OBJDR("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & OBJDR("tb1_TCD") & " AND " & "HCD" & "=" & OBJDR("tb1_HCD")) & """", "")   '保険者名
+                    strWrite &= "," & If(Refer("保険者マスタ", "HNM", "TCD=" & OBJDR("tb1_TCD") & " AND " & "HCD" & "=" & OBJDR("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & OBJDR("tb1_TCD") & " AND " & "HCD" & "=" & OBJDR("tb1_HCD")), """", """""") & """", "")   '保険者名
 
                     ' From here on, every field is appended in the same order as the header.
                     ' Counts and amounts are written as read, without quotes. In each group of
@@ -858,7 +858,7 @@ Partial Public Class FPDCLASSjcsv
                     strWrite = strWrite & "," & OBJDR("tb1_J1331")  '（再掲）75歳到達者のいる世帯に係る被保険者数　１月～３月　世帯数
                     strWrite = strWrite & "," & OBJDR("tb1_J1631")  '（再掲）75歳到達者のいる世帯に係る被保険者数　４月～９月　世帯数
                     '【10月～12月】　報告資料1　8：平均所得額　・基礎分　(1)後期高齢者 計
-                    strWrite = strWrite & "," & If(OBJDR("tb1_J104001") <> "", """" & OBJDR("tb1_J104001") & """", "")  ' a : ①被保険者数
+                    strWrite = strWrite & "," & If(OBJDR("tb1_J104001") <> "", """" & Replace(OBJDR("tb1_J104001"), """", """""") & """", "")  ' a : ①被保険者数
                     ' Field b is truncated, not rounded, to four decimals. For example 12.345678 ×
                     ' 10000 = 123456.78, Fix gives 123456, and ÷ 10000 gives 12.3456, written
                     ' "12.3456". A whole value like 3 is written "3.0000". Fix cuts toward zero,
@@ -873,7 +873,7 @@ Partial Public Class FPDCLASSjcsv
                     strWrite = strWrite & "," & OBJDR("tb1_J164101")    '【4月～9月】　　　　　    　世帯数
                     strWrite = strWrite & "," & OBJDR("tb1_J164501")    '【4月～9月】　      　所得額中央値　１０％相当
                     '【10月～12月】　報告資料1　8：平均所得額　・基礎分　(2)国民健康保険 計
-                    strWrite = strWrite & "," & If(OBJDR("tb1_J104002") <> "", """" & OBJDR("tb1_J104002") & """", "")   'a : ①被保険者数
+                    strWrite = strWrite & "," & If(OBJDR("tb1_J104002") <> "", """" & Replace(OBJDR("tb1_J104002"), """", """""") & """", "")   'a : ①被保険者数
                     strWrite = strWrite & "," & (Fix(Decimal.Parse(OBJDR("tb1_J104402")) * 10000) / 10000).ToString("0.0000") ' b : 月平均被保険者数(千人)
                     strWrite = strWrite & "," & OBJDR("tb1_J104102")    '  世帯数
                     strWrite = strWrite & "," & OBJDR("tb1_J104502")    '  所得額中央値　１０％相当
@@ -882,7 +882,7 @@ Partial Public Class FPDCLASSjcsv
                     strWrite = strWrite & "," & OBJDR("tb1_J164102")    '【4月～9月】　　　　　    　世帯数
                     strWrite = strWrite & "," & OBJDR("tb1_J164502")    '【4月～9月】　      　所得額中央値　１０％相当
                     '【10月～12月】　報告資料1　8：平均所得額　・後期分　(1)後期高齢者 計
-                    strWrite = strWrite & "," & If(OBJDR("tb1_J104003") <> "", """" & OBJDR("tb1_J104003") & """", "")  ' a : ③被保険者数
+                    strWrite = strWrite & "," & If(OBJDR("tb1_J104003") <> "", """" & Replace(OBJDR("tb1_J104003"), """", """""") & """", "")  ' a : ③被保険者数
                     strWrite = strWrite & "," & (Fix(Decimal.Parse(OBJDR("tb1_J104403")) * 10000) / 10000).ToString("0.0000") ' b : 月平均被保険者数(千人)
                     strWrite = strWrite & "," & OBJDR("tb1_J104103")    '  世帯数
                     strWrite = strWrite & "," & OBJDR("tb1_J104503")    '  所得額中央値　１０％相当
@@ -891,7 +891,7 @@ Partial Public Class FPDCLASSjcsv
                     strWrite = strWrite & "," & OBJDR("tb1_J164103")    '【4月～9月】　世帯数
                     strWrite = strWrite & "," & OBJDR("tb1_J164503")    '  所得額中央値　１０％相当
                     '【10月～12月】　報告資料1　8：平均所得額　・後期分　(2)国民健康保険 計
-                    strWrite = strWrite & "," & If(OBJDR("tb1_J104004") <> "", """" & OBJDR("tb1_J104004") & """", "")   ' a : ③被保険者数
+                    strWrite = strWrite & "," & If(OBJDR("tb1_J104004") <> "", """" & Replace(OBJDR("tb1_J104004"), """", """""") & """", "")   ' a : ③被保険者数
                     strWrite = strWrite & "," & (Fix(Decimal.Parse(OBJDR("tb1_J104404")) * 10000) / 10000).ToString("0.0000") ' b : 月平均被保険者数(千人)
                     strWrite = strWrite & "," & OBJDR("tb1_J104104")    '  世帯数
                     strWrite = strWrite & "," & OBJDR("tb1_J104504")    '  所得額中央値　１０％相当
@@ -900,7 +900,7 @@ Partial Public Class FPDCLASSjcsv
                     strWrite = strWrite & "," & OBJDR("tb1_J164104")    '【4月～9月】　　　　　　　世帯数
                     strWrite = strWrite & "," & OBJDR("tb1_J164504")    '  所得額中央値　１０％相当
                     '【10月～12月】　報告資料1　8：平均所得額　・介護分　(1)後期高齢者 計
-                    strWrite = strWrite & "," & If(OBJDR("tb1_J104005") <> "", """" & OBJDR("tb1_J104005") & """", "")   ' a : ⑤被保険者数
+                    strWrite = strWrite & "," & If(OBJDR("tb1_J104005") <> "", """" & Replace(OBJDR("tb1_J104005"), """", """""") & """", "")   ' a : ⑤被保険者数
                     strWrite = strWrite & "," & (Fix(Decimal.Parse(OBJDR("tb1_J104405")) * 10000) / 10000).ToString("0.0000") ' b : 月平均被保険者数(千人)
                     strWrite = strWrite & "," & OBJDR("tb1_J104105")    '  世帯数
                     strWrite = strWrite & "," & OBJDR("tb1_J104505")    '  所得額中央値　１０％相当
@@ -909,7 +909,7 @@ Partial Public Class FPDCLASSjcsv
                     strWrite = strWrite & "," & OBJDR("tb1_J164105")    '【4月～9月】　世帯数
                     strWrite = strWrite & "," & OBJDR("tb1_J164505")    '  所得額中央値　１０％相当
                     '【10月～12月】　報告資料1　8：平均所得額　・介護分　(2)国民健康保険 計
-                    strWrite = strWrite & "," & If(OBJDR("tb1_J104006") <> "", """" & OBJDR("tb1_J104006") & """", "")   ' a : ⑤被保険者数
+                    strWrite = strWrite & "," & If(OBJDR("tb1_J104006") <> "", """" & Replace(OBJDR("tb1_J104006"), """", """""") & """", "")   ' a : ⑤被保険者数
                     strWrite = strWrite & "," & (Fix(Decimal.Parse(OBJDR("tb1_J104406")) * 10000) / 10000).ToString("0.0000") ' b : 月平均被保険者数(千人)
                     strWrite = strWrite & "," & OBJDR("tb1_J104106")    '  世帯数
                     strWrite = strWrite & "," & OBJDR("tb1_J104506")    '  所得額中央値　１０％相当
@@ -918,7 +918,7 @@ Partial Public Class FPDCLASSjcsv
                     strWrite = strWrite & "," & OBJDR("tb1_J164106")    '【4月～9月】　　　　　　　世帯数
                     strWrite = strWrite & "," & OBJDR("tb1_J164506")    '  所得額中央値　１０％相当
                     '【10月～12月】　報告資料1　9：平均所得額　・基礎分　(1)後期高齢者 計
-                    strWrite = strWrite & "," & If(OBJDR("tb1_J104007") <> "", """" & OBJDR("tb1_J104007") & """", "")  ' a : ①被保険者数
+                    strWrite = strWrite & "," & If(OBJDR("tb1_J104007") <> "", """" & Replace(OBJDR("tb1_J104007"), """", """""") & """", "")  ' a : ①被保険者数
                     strWrite = strWrite & "," & (Fix(Decimal.Parse(OBJDR("tb1_J104407")) * 10000) / 10000).ToString("0.0000") ' b : 月平均被保険者数(千人)
                     strWrite = strWrite & "," & OBJDR("tb1_J104107")    '  世帯数
                     strWrite = strWrite & "," & OBJDR("tb1_J104507")    '  所得額中央値　１０％相当
@@ -927,7 +927,7 @@ Partial Public Class FPDCLASSjcsv
                     strWrite = strWrite & "," & OBJDR("tb1_J164107")    '【4月～9月】　　　　　           　世帯数
                     strWrite = strWrite & "," & OBJDR("tb1_J164507")    ' 所得額中央値　１０％相当
                     '【10月～12月】　報告資料1　9：平均所得額　・基礎分　(2)国民健康保険 計
-                    strWrite = strWrite & "," & If(OBJDR("tb1_J104008") <> "", """" & OBJDR("tb1_J104008") & """", "") ' a : ①被保険者数
+                    strWrite = strWrite & "," & If(OBJDR("tb1_J104008") <> "", """" & Replace(OBJDR("tb1_J104008"), """", """""") & """", "") ' a : ①被保険者数
                     strWrite = strWrite & "," & (Fix(Decimal.Parse(OBJDR("tb1_J104408")) * 10000) / 10000).ToString("0.0000") ' b : 月平均被保険者数(千人)
                     strWrite = strWrite & "," & OBJDR("tb1_J104108")    '  世帯数
                     strWrite = strWrite & "," & OBJDR("tb1_J104508")    '  所得額中央値　１０％相当
@@ -936,7 +936,7 @@ Partial Public Class FPDCLASSjcsv
                     strWrite = strWrite & "," & OBJDR("tb1_J164108")    '【4月～9月】　　　　　　　世帯数
                     strWrite = strWrite & "," & OBJDR("tb1_J164508")    '【4月～9月】　所得額中央値　１０％相当
                     '【10月～12月】　報告資料1　9：平均所得額　・後期分　(1)後期高齢者 計
-                    strWrite = strWrite & "," & If(OBJDR("tb1_J104009") <> "", """" & OBJDR("tb1_J104009") & """", "") ' a : ③被保険者数
+                    strWrite = strWrite & "," & If(OBJDR("tb1_J104009") <> "", """" & Replace(OBJDR("tb1_J104009"), """", """""") & """", "") ' a : ③被保険者数
                     strWrite = strWrite & "," & (Fix(Decimal.Parse(OBJDR("tb1_J104409")) * 10000) / 10000).ToString("0.0000") ' b : 月平均被保険者数(千人)
                     strWrite = strWrite & "," & OBJDR("tb1_J104109")    '  世帯数
                     strWrite = strWrite & "," & OBJDR("tb1_J104509")    '  所得額中央値　１０％相当
@@ -968,7 +968,7 @@ Partial Public Class FPDCLASSjcsv
                     strWrite = strWrite & "," & OBJDR("tb1_J2331")  '　１月～３月　世帯数
                     strWrite = strWrite & "," & OBJDR("tb1_J2631")  '　４月～９月　世帯数
                     '【10月～12月】　報告資料2　8：平均所得額　・基礎分　(1)後期高齢者 計
-                    strWrite = strWrite & "," & If(OBJDR("tb1_J204001") <> "", """" & OBJDR("tb1_J204001") & """", "")      ' a : ①被保険者数
+                    strWrite = strWrite & "," & If(OBJDR("tb1_J204001") <> "", """" & Replace(OBJDR("tb1_J204001"), """", """""") & """", "")      ' a : ①被保険者数
                     strWrite = strWrite & "," & (Fix(Decimal.Parse(OBJDR("tb1_J204401")) * 10000) / 10000).ToString("0.0000") ' b : 月平均被保険者数(千人)
                     strWrite = strWrite & "," & OBJDR("tb1_J204101")    '  世帯数
                     strWrite = strWrite & "," & OBJDR("tb1_J204501")    '  所得額中央値　１０％相当
@@ -977,7 +977,7 @@ Partial Public Class FPDCLASSjcsv
                     strWrite = strWrite & "," & OBJDR("tb1_J264101")    '【4月～9月】　世帯数
                     strWrite = strWrite & "," & OBJDR("tb1_J264501")    '   所得額中央値　１０％相当
                     '【10月～12月】　報告資料2　8：平均所得額　・基礎分　(2)国民健康保険 計
-                    strWrite = strWrite & "," & If(OBJDR("tb1_J204002") <> "", """" & OBJDR("tb1_J204002") & """", "")   ' a : ①被保険者数
+                    strWrite = strWrite & "," & If(OBJDR("tb1_J204002") <> "", """" & Replace(OBJDR("tb1_J204002"), """", """""") & """", "")   ' a : ①被保険者数
                     strWrite = strWrite & "," & (Fix(Decimal.Parse(OBJDR("tb1_J204402")) * 10000) / 10000).ToString("0.0000") ' b : 月平均被保険者数(千人)
                     strWrite = strWrite & "," & OBJDR("tb1_J204102")    '世帯数
                     strWrite = strWrite & "," & OBJDR("tb1_J204502")    '所得額中央値　１０％相当
@@ -986,7 +986,7 @@ Partial Public Class FPDCLASSjcsv
                     strWrite = strWrite & "," & OBJDR("tb1_J264102")    '【4月～9月】　　　　　　　世帯数
                     strWrite = strWrite & "," & OBJDR("tb1_J264502")    '【4月～9月】　所得額中央値　１０％相当
                     '【10月～12月】　報告資料2　8：平均所得額　・後期分　(1)後期高齢者 計
-                    strWrite = strWrite & "," & If(OBJDR("tb1_J204003") <> "", """" & OBJDR("tb1_J204003") & """", "")  ' a : ③被保険者数
+                    strWrite = strWrite & "," & If(OBJDR("tb1_J204003") <> "", """" & Replace(OBJDR("tb1_J204003"), """", """""") & """", "")  ' a : ③被保険者数
                     strWrite = strWrite & "," & (Fix(Decimal.Parse(OBJDR("tb1_J204403")) * 10000) / 10000).ToString("0.0000") ' b : 月平均被保険者数(千人)
                     strWrite = strWrite & "," & OBJDR("tb1_J204103")    '  世帯数
                     strWrite = strWrite & "," & OBJDR("tb1_J204503")    ' 所得額中央値　１０％相当
@@ -995,7 +995,7 @@ Partial Public Class FPDCLASSjcsv
                     strWrite = strWrite & "," & OBJDR("tb1_J264103")    '【4月～9月】　世帯数
                     strWrite = strWrite & "," & OBJDR("tb1_J264503")    '所得額中央値　１０％相当
                     '【10月～12月】　報告資料2　8：平均所得額　・後期分　(2)国民健康保険 計
-                    strWrite = strWrite & "," & If(OBJDR("tb1_J204004") <> "", """" & OBJDR("tb1_J204004") & """", "")   ' a : ③被保険者数
+                    strWrite = strWrite & "," & If(OBJDR("tb1_J204004") <> "", """" & Replace(OBJDR("tb1_J204004"), """", """""") & """", "")   ' a : ③被保険者数
                     strWrite = strWrite & "," & (Fix(Decimal.Parse(OBJDR("tb1_J204404")) * 10000) / 10000).ToString("0.0000") ' b : 月平均被保険者数(千人)
                     strWrite = strWrite & "," & OBJDR("tb1_J204104")    ' 世帯数
                     strWrite = strWrite & "," & OBJDR("tb1_J204504")    ' 所得額中央値　１０％相当
@@ -1004,7 +1004,7 @@ Partial Public Class FPDCLASSjcsv
                     strWrite = strWrite & "," & OBJDR("tb1_J264104")    ' 【4月～9月】　　　　　　　世帯数
                     strWrite = strWrite & "," & OBJDR("tb1_J264504")    '所得額中央値　１０％相当
                     '【10月～12月】　報告資料2　8：平均所得額　・介護分　(1)後期高齢者 計
-                    strWrite = strWrite & "," & If(OBJDR("tb1_J204005") <> "", """" & OBJDR("tb1_J204005") & """", "")    ' a : ⑤被保険者数
+                    strWrite = strWrite & "," & If(OBJDR("tb1_J204005") <> "", """" & Replace(OBJDR("tb1_J204005"), """", """""") & """", "")    ' a : ⑤被保険者数
                     strWrite = strWrite & "," & (Fix(Decimal.Parse(OBJDR("tb1_J204405")) * 10000) / 10000).ToString("0.0000") ' b : 月平均被保険者数(千人)
                     strWrite = strWrite & "," & OBJDR("tb1_J204105")    ' 世帯数
                     strWrite = strWrite & "," & OBJDR("tb1_J204505")    ' 所得額中央値　１０％相当
@@ -1013,7 +1013,7 @@ Partial Public Class FPDCLASSjcsv
                     strWrite = strWrite & "," & OBJDR("tb1_J264105")    ' 【4月～9月】　世帯数
                     strWrite = strWrite & "," & OBJDR("tb1_J264505")    ' 所得額中央値　１０％相当
                     '【10月～12月】　報告資料2　8：平均所得額　・介護分　(2)国民健康保険 計
-                    strWrite = strWrite & "," & If(OBJDR("tb1_J204006") <> "", """" & OBJDR("tb1_J204006") & """", "")    ' a : ⑤被保険者数
+                    strWrite = strWrite & "," & If(OBJDR("tb1_J204006") <> "", """" & Replace(OBJDR("tb1_J204006"), """", """""") & """", "")    ' a : ⑤被保険者数
                     strWrite = strWrite & "," & (Fix(Decimal.Parse(OBJDR("tb1_J204406")) * 10000) / 10000).ToString("0.0000") ' b : 月平均被保険者数(千人)
                     strWrite = strWrite & "," & OBJDR("tb1_J204106")    ' 世帯数
                     strWrite = strWrite & "," & OBJDR("tb1_J204506")    ' 所得額中央値　１０％相当
@@ -1022,7 +1022,7 @@ Partial Public Class FPDCLASSjcsv
                     strWrite = strWrite & "," & OBJDR("tb1_J264106")    ' 【4月～9月】　世帯数
                     strWrite = strWrite & "," & OBJDR("tb1_J264506")    ' 所得額中央値　１０％相当
                     '【10月～12月】　報告資料2　9：平均所得額　・基礎分　(1)後期高齢者 計
-                    strWrite = strWrite & "," & If(OBJDR("tb1_J204007") <> "", """" & OBJDR("tb1_J204007") & """", "")   ' a : ①被保険者数
+                    strWrite = strWrite & "," & If(OBJDR("tb1_J204007") <> "", """" & Replace(OBJDR("tb1_J204007"), """", """""") & """", "")   ' a : ①被保険者数
                     strWrite = strWrite & "," & (Fix(Decimal.Parse(OBJDR("tb1_J204407")) * 10000) / 10000).ToString("0.0000") ' b : 月平均被保険者数(千人)
                     strWrite = strWrite & "," & OBJDR("tb1_J204107")    ' 世帯数
                     strWrite = strWrite & "," & OBJDR("tb1_J204507")    ' 所得額中央値　１０％相当
@@ -1031,7 +1031,7 @@ Partial Public Class FPDCLASSjcsv
                     strWrite = strWrite & "," & OBJDR("tb1_J264107")    ' 【4月～9月】　　　　           世帯数
                     strWrite = strWrite & "," & OBJDR("tb1_J264507")    ' 所得額中央値　１０％相当
                     '【10月～12月】　報告資料2　9：平均所得額　・基礎分　(2)国民健康保険 計
-                    strWrite = strWrite & "," & If(OBJDR("tb1_J204008") <> "", """" & OBJDR("tb1_J204008") & """", "")   ' a : ①被保険者数
+                    strWrite = strWrite & "," & If(OBJDR("tb1_J204008") <> "", """" & Replace(OBJDR("tb1_J204008"), """", """""") & """", "")   ' a : ①被保険者数
                     strWrite = strWrite & "," & (Fix(Decimal.Parse(OBJDR("tb1_J204408")) * 10000) / 10000).ToString("0.0000") ' b : 月平均被保険者数(千人)
                     strWrite = strWrite & "," & OBJDR("tb1_J204108")    ' 世帯数
                     strWrite = strWrite & "," & OBJDR("tb1_J204508")    ' 所得額中央値　１０％相当
@@ -1040,7 +1040,7 @@ Partial Public Class FPDCLASSjcsv
                     strWrite = strWrite & "," & OBJDR("tb1_J264108")    ' 【4月～9月】　　　　　　　世帯数
                     strWrite = strWrite & "," & OBJDR("tb1_J264508")    ' 所得額中央値　１０％相当
                     '【10月～12月】　報告資料2　9：平均所得額　・後期分　(1)後期高齢者 計
-                    strWrite = strWrite & "," & If(OBJDR("tb1_J204009") <> "", """" & OBJDR("tb1_J204009") & """", "") ' a : ③被保険者数
+                    strWrite = strWrite & "," & If(OBJDR("tb1_J204009") <> "", """" & Replace(OBJDR("tb1_J204009"), """", """""") & """", "") ' a : ③被保険者数
                     strWrite = strWrite & "," & (Fix(Decimal.Parse(OBJDR("tb1_J204409")) * 10000) / 10000).ToString("0.0000") ' b : 月平均被保険者数(千人)
                     strWrite = strWrite & "," & OBJDR("tb1_J204109")    ' 世帯数
                     strWrite = strWrite & "," & OBJDR("tb1_J204509")    ' 所得額中央値　１０％相当
@@ -1073,7 +1073,7 @@ Partial Public Class FPDCLASSjcsv
                     strWrite = strWrite & "," & OBJDR("tb2_J3631")
 
                     '（再掲）　【10月～12月】　報告資料4　2：平均総所得金額等　・基礎分　(1)後期高齢者 計
-                    strWrite = strWrite & "," & If(OBJDR("tb2_J304001") <> "", """" & OBJDR("tb2_J304001") & """", "")
+                    strWrite = strWrite & "," & If(OBJDR("tb2_J304001") <> "", """" & Replace(OBJDR("tb2_J304001"), """", """""") & """", "")
                     strWrite = strWrite & "," & (Fix(Decimal.Parse(OBJDR("tb2_J304401")) * 10000) / 10000).ToString("0.0000") ' b : 月平均被保険者数(千人)
                     strWrite = strWrite & "," & OBJDR("tb2_J304101")
                     strWrite = strWrite & "," & OBJDR("tb2_J304501")
@@ -1082,7 +1082,7 @@ Partial Public Class FPDCLASSjcsv
                     strWrite = strWrite & "," & OBJDR("tb2_J364101")
                     strWrite = strWrite & "," & OBJDR("tb2_J364501")
                     '（再掲）　【10月～12月】　報告資料4　2：平均総所得金額等　・基礎分　(2)国民健康保険 計
-                    strWrite = strWrite & "," & If(OBJDR("tb2_J304002") <> "", """" & OBJDR("tb2_J304002") & """", "")
+                    strWrite = strWrite & "," & If(OBJDR("tb2_J304002") <> "", """" & Replace(OBJDR("tb2_J304002"), """", """""") & """", "")
                     strWrite = strWrite & "," & (Fix(Decimal.Parse(OBJDR("tb2_J304402")) * 10000) / 10000).ToString("0.0000") ' b : 月平均被保険者数(千人)
                     strWrite = strWrite & "," & OBJDR("tb2_J304102")
                     strWrite = strWrite & "," & OBJDR("tb2_J304502")
@@ -1091,7 +1091,7 @@ Partial Public Class FPDCLASSjcsv
                     strWrite = strWrite & "," & OBJDR("tb2_J364102")
                     strWrite = strWrite & "," & OBJDR("tb2_J364502")
                     '（再掲）　【10月～12月】　報告資料4　2：平均総所得金額等　・後期分　(1)後期高齢者 計
-                    strWrite = strWrite & "," & If(OBJDR("tb2_J304003") <> "", """" & OBJDR("tb2_J304003") & """", "")
+                    strWrite = strWrite & "," & If(OBJDR("tb2_J304003") <> "", """" & Replace(OBJDR("tb2_J304003"), """", """""") & """", "")
                     strWrite = strWrite & "," & (Fix(Decimal.Parse(OBJDR("tb2_J304403")) * 10000) / 10000).ToString("0.0000") ' b : 月平均被保険者数(千人)
                     strWrite = strWrite & "," & OBJDR("tb2_J304103")
                     strWrite = strWrite & "," & OBJDR("tb2_J304503")
@@ -1100,7 +1100,7 @@ Partial Public Class FPDCLASSjcsv
                     strWrite = strWrite & "," & OBJDR("tb2_J364103")
                     strWrite = strWrite & "," & OBJDR("tb2_J364503")
                     '（再掲）　【10月～12月】　報告資料4　2：平均総所得金額等　・後期分　(2)国民健康保険 計
-                    strWrite = strWrite & "," & If(OBJDR("tb2_J304004") <> "", """" & OBJDR("tb2_J304004") & """", "")
+                    strWrite = strWrite & "," & If(OBJDR("tb2_J304004") <> "", """" & Replace(OBJDR("tb2_J304004"), """", """""") & """", "")
                     strWrite = strWrite & "," & (Fix(Decimal.Parse(OBJDR("tb2_J304404")) * 10000) / 10000).ToString("0.0000") ' b : 月平均被保険者数(千人)
                     strWrite = strWrite & "," & OBJDR("tb2_J304104")
                     strWrite = strWrite & "," & OBJDR("tb2_J304504")
@@ -1109,7 +1109,7 @@ Partial Public Class FPDCLASSjcsv
                     strWrite = strWrite & "," & OBJDR("tb2_J364104")
                     strWrite = strWrite & "," & OBJDR("tb2_J364504")
                     '（再掲）　【10月～12月】　報告資料4　2：平均総所得金額等　・介護分　(1)後期高齢者 計
-                    strWrite = strWrite & "," & If(OBJDR("tb2_J304005") <> "", """" & OBJDR("tb2_J304005") & """", "")
+                    strWrite = strWrite & "," & If(OBJDR("tb2_J304005") <> "", """" & Replace(OBJDR("tb2_J304005"), """", """""") & """", "")
                     strWrite = strWrite & "," & (Fix(Decimal.Parse(OBJDR("tb2_J304405")) * 10000) / 10000).ToString("0.0000") ' b : 月平均被保険者数(千人)
                     strWrite = strWrite & "," & OBJDR("tb2_J304105")
                     strWrite = strWrite & "," & OBJDR("tb2_J304505")
@@ -1118,7 +1118,7 @@ Partial Public Class FPDCLASSjcsv
                     strWrite = strWrite & "," & OBJDR("tb2_J364105")
                     strWrite = strWrite & "," & OBJDR("tb2_J364505")
                     '（再掲）　【10月～12月】　報告資料4　2：平均総所得金額等　・介護分　(2)国民健康保険 計
-                    strWrite = strWrite & "," & If(OBJDR("tb2_J304006") <> "", """" & OBJDR("tb2_J304006") & """", "")
+                    strWrite = strWrite & "," & If(OBJDR("tb2_J304006") <> "", """" & Replace(OBJDR("tb2_J304006"), """", """""") & """", "")
                     strWrite = strWrite & "," & (Fix(Decimal.Parse(OBJDR("tb2_J304406")) * 10000) / 10000).ToString("0.0000") ' b : 月平均被保険者数(千人)
                     strWrite = strWrite & "," & OBJDR("tb2_J304106")
                     strWrite = strWrite & "," & OBJDR("tb2_J304506")
@@ -1127,7 +1127,7 @@ Partial Public Class FPDCLASSjcsv
                     strWrite = strWrite & "," & OBJDR("tb2_J364106")
                     strWrite = strWrite & "," & OBJDR("tb2_J364506")
                     '（再掲）　【10月～12月】　報告資料4　3：平均総所得金額等　・基礎分　(1)後期高齢者 計
-                    strWrite = strWrite & "," & If(OBJDR("tb2_J304007") <> "", """" & OBJDR("tb2_J304007") & """", "")
+                    strWrite = strWrite & "," & If(OBJDR("tb2_J304007") <> "", """" & Replace(OBJDR("tb2_J304007"), """", """""") & """", "")
                     strWrite = strWrite & "," & (Fix(Decimal.Parse(OBJDR("tb2_J304407")) * 10000) / 10000).ToString("0.0000") ' b : 月平均被保険者数(千人)
                     strWrite = strWrite & "," & OBJDR("tb2_J304107")
                     strWrite = strWrite & "," & OBJDR("tb2_J304507")
@@ -1161,7 +1161,7 @@ Partial Public Class FPDCLASSjcsv
                     strWrite = strWrite & "," & OBJDR("tb2_J4331")
                     strWrite = strWrite & "," & OBJDR("tb2_J4631")
                     '（再掲）　【10月～12月】　報告資料4　3：平均総所得金額等　・後期分　(1)後期高齢者 計
-                    strWrite = strWrite & "," & If(OBJDR("tb2_J404001") <> "", """" & OBJDR("tb2_J404001") & """", "")
+                    strWrite = strWrite & "," & If(OBJDR("tb2_J404001") <> "", """" & Replace(OBJDR("tb2_J404001"), """", """""") & """", "")
                     strWrite = strWrite & "," & (Fix(Decimal.Parse(OBJDR("tb2_J404401")) * 10000) / 10000).ToString("0.0000") ' b : 月平均被保険者数(千人)
                     strWrite = strWrite & "," & OBJDR("tb2_J404101")
                     strWrite = strWrite & "," & OBJDR("tb2_J404501")
@@ -1170,7 +1170,7 @@ Partial Public Class FPDCLASSjcsv
                     strWrite = strWrite & "," & OBJDR("tb2_J464101")
                     strWrite = strWrite & "," & OBJDR("tb2_J464501")
                     '（再掲）　【10月～12月】　報告資料4　3：平均総所得金額等　・後期分　(2)国民健康保険 計
-                    strWrite = strWrite & "," & If(OBJDR("tb2_J404002") <> "", """" & OBJDR("tb2_J404002") & """", "")
+                    strWrite = strWrite & "," & If(OBJDR("tb2_J404002") <> "", """" & Replace(OBJDR("tb2_J404002"), """", """""") & """", "")
                     strWrite = strWrite & "," & (Fix(Decimal.Parse(OBJDR("tb2_J404402")) * 10000) / 10000).ToString("0.0000") ' b : 月平均被保険者数(千人)
                     strWrite = strWrite & "," & OBJDR("tb2_J404102")
                     strWrite = strWrite & "," & OBJDR("tb2_J404502")
@@ -1179,7 +1179,7 @@ Partial Public Class FPDCLASSjcsv
                     strWrite = strWrite & "," & OBJDR("tb2_J464102")
                     strWrite = strWrite & "," & OBJDR("tb2_J464502")
                     '（再掲）　【10月～12月】　報告資料4　3：平均総所得金額等　・後期分　(1)後期高齢者 計
-                    strWrite = strWrite & "," & If(OBJDR("tb2_J404003") <> "", """" & OBJDR("tb2_J404003") & """", "")
+                    strWrite = strWrite & "," & If(OBJDR("tb2_J404003") <> "", """" & Replace(OBJDR("tb2_J404003"), """", """""") & """", "")
                     strWrite = strWrite & "," & (Fix(Decimal.Parse(OBJDR("tb2_J404403")) * 10000) / 10000).ToString("0.0000") ' b : 月平均被保険者数(千人)
                     strWrite = strWrite & "," & OBJDR("tb2_J404103")
                     strWrite = strWrite & "," & OBJDR("tb2_J404503")
@@ -1188,7 +1188,7 @@ Partial Public Class FPDCLASSjcsv
                     strWrite = strWrite & "," & OBJDR("tb2_J464103")
                     strWrite = strWrite & "," & OBJDR("tb2_J464503")
                     '（再掲）　【10月～12月】　報告資料4　3：平均総所得金額等　・後期分　(2)国民健康保険 計
-                    strWrite = strWrite & "," & If(OBJDR("tb2_J404004") <> "", """" & OBJDR("tb2_J404004") & """", "")
+                    strWrite = strWrite & "," & If(OBJDR("tb2_J404004") <> "", """" & Replace(OBJDR("tb2_J404004"), """", """""") & """", "")
                     strWrite = strWrite & "," & (Fix(Decimal.Parse(OBJDR("tb2_J404404")) * 10000) / 10000).ToString("0.0000") ' b : 月平均被保険者数(千人)
                     strWrite = strWrite & "," & OBJDR("tb2_J404104")
                     strWrite = strWrite & "," & OBJDR("tb2_J404504")
@@ -1197,7 +1197,7 @@ Partial Public Class FPDCLASSjcsv
                     strWrite = strWrite & "," & OBJDR("tb2_J464104")
                     strWrite = strWrite & "," & OBJDR("tb2_J464504")
                     '（再掲）　【10月～12月】　報告資料4　3：平均総所得金額等　・介護分　(1)後期高齢者 計
-                    strWrite = strWrite & "," & If(OBJDR("tb2_J404005") <> "", """" & OBJDR("tb2_J404005") & """", "")
+                    strWrite = strWrite & "," & If(OBJDR("tb2_J404005") <> "", """" & Replace(OBJDR("tb2_J404005"), """", """""") & """", "")
                     strWrite = strWrite & "," & (Fix(Decimal.Parse(OBJDR("tb2_J404405")) * 10000) / 10000).ToString("0.0000") ' b : 月平均被保険者数(千人)
                     strWrite = strWrite & "," & OBJDR("tb2_J404105")
                     strWrite = strWrite & "," & OBJDR("tb2_J404505")
@@ -1206,7 +1206,7 @@ Partial Public Class FPDCLASSjcsv
                     strWrite = strWrite & "," & OBJDR("tb2_J464105")
                     strWrite = strWrite & "," & OBJDR("tb2_J464505")
                     '（再掲）　【10月～12月】　報告資料4　3：平均総所得金額等　・介護分　(2)国民健康保険 計
-                    strWrite = strWrite & "," & If(OBJDR("tb2_J404006") <> "", """" & OBJDR("tb2_J404006") & """", "")
+                    strWrite = strWrite & "," & If(OBJDR("tb2_J404006") <> "", """" & Replace(OBJDR("tb2_J404006"), """", """""") & """", "")
                     strWrite = strWrite & "," & (Fix(Decimal.Parse(OBJDR("tb2_J404406")) * 10000) / 10000).ToString("0.0000") ' b : 月平均被保険者数(千人)
                     strWrite = strWrite & "," & OBJDR("tb2_J404106")
                     strWrite = strWrite & "," & OBJDR("tb2_J404506")
@@ -1215,7 +1215,7 @@ Partial Public Class FPDCLASSjcsv
                     strWrite = strWrite & "," & OBJDR("tb2_J464106")
                     strWrite = strWrite & "," & OBJDR("tb2_J464506")
                     '（再掲）　【10月～12月】　報告資料4　4：平均総所得金額等　・基礎分　(1)後期高齢者 計
-                    strWrite = strWrite & "," & If(OBJDR("tb2_J404007") <> "", """" & OBJDR("tb2_J404007") & """", "")
+                    strWrite = strWrite & "," & If(OBJDR("tb2_J404007") <> "", """" & Replace(OBJDR("tb2_J404007"), """", """""") & """", "")
                     strWrite = strWrite & "," & (Fix(Decimal.Parse(OBJDR("tb2_J404407")) * 10000) / 10000).ToString("0.0000") ' b : 月平均被保険者数(千人)
                     strWrite = strWrite & "," & OBJDR("tb2_J404107")
                     strWrite = strWrite & "," & OBJDR("tb2_J404507")

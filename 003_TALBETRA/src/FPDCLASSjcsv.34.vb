@@ -871,7 +871,7 @@ Partial Public Class FPDCLASSjcsv
                     strLINE = strLINE & "," & Val(drDataPrint1.Item("tb1_HCD")).ToString("000")
 
                     '保険者名
-                    strLINE = strLINE & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & drDataPrint1.Item("tb1_TCD") & " AND " & "HCD" & "=" & drDataPrint1.Item("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & drDataPrint1.Item("tb1_TCD") & " AND " & "HCD" & "=" & drDataPrint1.Item("tb1_HCD")) & """", "")
+                    strLINE = strLINE & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & drDataPrint1.Item("tb1_TCD") & " AND " & "HCD" & "=" & drDataPrint1.Item("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & drDataPrint1.Item("tb1_TCD") & " AND " & "HCD" & "=" & drDataPrint1.Item("tb1_HCD")), """", """""") & """", "")
 
                     ' Plain fields are joined as the reader returns them, with no quotes and no
                     ' number formatting, so their text is whatever the database value converts to.
@@ -883,7 +883,7 @@ Partial Public Class FPDCLASSjcsv
                     strLINE = strLINE & "," & drDataPrint1.Item("tb1_J1631")
                     '--------------------
                     '1
-                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb1_J104001") <> "", """" & drDataPrint1.Item("tb1_J104001") & """", "")
+                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb1_J104001") <> "", """" & Replace(drDataPrint1.Item("tb1_J104001"), """", """""") & """", "")
                     ' This figure is cut, not rounded, to four decimal places. Fix drops every
                     ' digit past the fourth after scaling by 10000, and the division and the
                     ' "0.0000" format bring it back. For example, 1.23456 becomes 12345.6, then
@@ -901,7 +901,7 @@ Partial Public Class FPDCLASSjcsv
                     strLINE = strLINE & "," & drDataPrint1.Item("tb1_J164101")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb1_J164501")
                     '2
-                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb1_J104002") <> "", """" & drDataPrint1.Item("tb1_J104002") & """", "")
+                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb1_J104002") <> "", """" & Replace(drDataPrint1.Item("tb1_J104002"), """", """""") & """", "")
                     strLINE = strLINE & "," & (Fix(Decimal.Parse(drDataPrint1.Item("tb1_J104402")) * 10000) / 10000) _
                                             .ToString("0.0000")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb1_J104102")
@@ -911,7 +911,7 @@ Partial Public Class FPDCLASSjcsv
                     strLINE = strLINE & "," & drDataPrint1.Item("tb1_J164102")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb1_J164502")
                     '3
-                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb1_J104003") <> "", """" & drDataPrint1.Item("tb1_J104003") & """", "")
+                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb1_J104003") <> "", """" & Replace(drDataPrint1.Item("tb1_J104003"), """", """""") & """", "")
                     strLINE = strLINE & "," & (Fix(Decimal.Parse(drDataPrint1.Item("tb1_J104403")) * 10000) / 10000) _
                                             .ToString("0.0000")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb1_J104103")
@@ -921,7 +921,7 @@ Partial Public Class FPDCLASSjcsv
                     strLINE = strLINE & "," & drDataPrint1.Item("tb1_J164103")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb1_J164503")
                     '4
-                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb1_J104004") <> "", """" & drDataPrint1.Item("tb1_J104004") & """", "")
+                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb1_J104004") <> "", """" & Replace(drDataPrint1.Item("tb1_J104004"), """", """""") & """", "")
                     strLINE = strLINE & "," & (Fix(Decimal.Parse(drDataPrint1.Item("tb1_J104404")) * 10000) / 10000) _
                                             .ToString("0.0000")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb1_J104104")
@@ -931,7 +931,7 @@ Partial Public Class FPDCLASSjcsv
                     strLINE = strLINE & "," & drDataPrint1.Item("tb1_J164104")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb1_J164504")
                     '5
-                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb1_J104005") <> "", """" & drDataPrint1.Item("tb1_J104005") & """", "")
+                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb1_J104005") <> "", """" & Replace(drDataPrint1.Item("tb1_J104005"), """", """""") & """", "")
                     strLINE = strLINE & "," & (Fix(Decimal.Parse(drDataPrint1.Item("tb1_J104405")) * 10000) / 10000) _
                                             .ToString("0.0000")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb1_J104105")
@@ -941,7 +941,7 @@ Partial Public Class FPDCLASSjcsv
                     strLINE = strLINE & "," & drDataPrint1.Item("tb1_J164105")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb1_J164505")
                     '6
-                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb1_J104006") <> "", """" & drDataPrint1.Item("tb1_J104006") & """", "")
+                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb1_J104006") <> "", """" & Replace(drDataPrint1.Item("tb1_J104006"), """", """""") & """", "")
                     strLINE = strLINE & "," & (Fix(Decimal.Parse(drDataPrint1.Item("tb1_J104406")) * 10000) / 10000) _
                                             .ToString("0.0000")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb1_J104106")
@@ -951,7 +951,7 @@ Partial Public Class FPDCLASSjcsv
                     strLINE = strLINE & "," & drDataPrint1.Item("tb1_J164106")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb1_J164506")
                     '7
-                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb1_J104007") <> "", """" & drDataPrint1.Item("tb1_J104007") & """", "")
+                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb1_J104007") <> "", """" & Replace(drDataPrint1.Item("tb1_J104007"), """", """""") & """", "")
                     strLINE = strLINE & "," & (Fix(Decimal.Parse(drDataPrint1.Item("tb1_J104407")) * 10000) / 10000) _
                                             .ToString("0.0000")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb1_J104107")
@@ -961,7 +961,7 @@ Partial Public Class FPDCLASSjcsv
                     strLINE = strLINE & "," & drDataPrint1.Item("tb1_J164107")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb1_J164507")
                     '8
-                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb1_J104008") <> "", """" & drDataPrint1.Item("tb1_J104008") & """", "")
+                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb1_J104008") <> "", """" & Replace(drDataPrint1.Item("tb1_J104008"), """", """""") & """", "")
                     strLINE = strLINE & "," & (Fix(Decimal.Parse(drDataPrint1.Item("tb1_J104408")) * 10000) / 10000) _
                                             .ToString("0.0000")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb1_J104108")
@@ -971,7 +971,7 @@ Partial Public Class FPDCLASSjcsv
                     strLINE = strLINE & "," & drDataPrint1.Item("tb1_J164108")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb1_J164508")
                     '9
-                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb1_J104009") <> "", """" & drDataPrint1.Item("tb1_J104009") & """", "")
+                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb1_J104009") <> "", """" & Replace(drDataPrint1.Item("tb1_J104009"), """", """""") & """", "")
                     strLINE = strLINE & "," & (Fix(Decimal.Parse(drDataPrint1.Item("tb1_J104409")) * 10000) / 10000) _
                                             .ToString("0.0000")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb1_J104109")
@@ -1002,7 +1002,7 @@ Partial Public Class FPDCLASSjcsv
                     strLINE = strLINE & "," & drDataPrint1.Item("tb1_J2631")
                     '--------------------
                     '12
-                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb1_J204001") <> "", """" & drDataPrint1.Item("tb1_J204001") & """", "")
+                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb1_J204001") <> "", """" & Replace(drDataPrint1.Item("tb1_J204001"), """", """""") & """", "")
                     strLINE = strLINE & "," & (Fix(Decimal.Parse(drDataPrint1.Item("tb1_J204401")) * 10000) / 10000) _
                                             .ToString("0.0000")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb1_J204101")
@@ -1012,7 +1012,7 @@ Partial Public Class FPDCLASSjcsv
                     strLINE = strLINE & "," & drDataPrint1.Item("tb1_J264101")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb1_J264501")
                     '13
-                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb1_J204002") <> "", """" & drDataPrint1.Item("tb1_J204002") & """", "")
+                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb1_J204002") <> "", """" & Replace(drDataPrint1.Item("tb1_J204002"), """", """""") & """", "")
                     strLINE = strLINE & "," & (Fix(Decimal.Parse(drDataPrint1.Item("tb1_J204402")) * 10000) / 10000) _
                                             .ToString("0.0000")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb1_J204102")
@@ -1022,7 +1022,7 @@ Partial Public Class FPDCLASSjcsv
                     strLINE = strLINE & "," & drDataPrint1.Item("tb1_J264102")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb1_J264502")
                     '14
-                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb1_J204003") <> "", """" & drDataPrint1.Item("tb1_J204003") & """", "")
+                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb1_J204003") <> "", """" & Replace(drDataPrint1.Item("tb1_J204003"), """", """""") & """", "")
                     strLINE = strLINE & "," & (Fix(Decimal.Parse(drDataPrint1.Item("tb1_J204403")) * 10000) / 10000) _
                                             .ToString("0.0000")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb1_J204103")
@@ -1032,7 +1032,7 @@ Partial Public Class FPDCLASSjcsv
                     strLINE = strLINE & "," & drDataPrint1.Item("tb1_J264103")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb1_J264503")
                     '15
-                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb1_J204004") <> "", """" & drDataPrint1.Item("tb1_J204004") & """", "")
+                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb1_J204004") <> "", """" & Replace(drDataPrint1.Item("tb1_J204004"), """", """""") & """", "")
                     strLINE = strLINE & "," & (Fix(Decimal.Parse(drDataPrint1.Item("tb1_J204404")) * 10000) / 10000) _
                                             .ToString("0.0000")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb1_J204104")
@@ -1042,7 +1042,7 @@ Partial Public Class FPDCLASSjcsv
                     strLINE = strLINE & "," & drDataPrint1.Item("tb1_J264104")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb1_J264504")
                     '16
-                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb1_J204005") <> "", """" & drDataPrint1.Item("tb1_J204005") & """", "")
+                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb1_J204005") <> "", """" & Replace(drDataPrint1.Item("tb1_J204005"), """", """""") & """", "")
                     strLINE = strLINE & "," & (Fix(Decimal.Parse(drDataPrint1.Item("tb1_J204405")) * 10000) / 10000) _
                                             .ToString("0.0000")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb1_J204105")
@@ -1052,7 +1052,7 @@ Partial Public Class FPDCLASSjcsv
                     strLINE = strLINE & "," & drDataPrint1.Item("tb1_J264105")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb1_J264505")
                     '17
-                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb1_J204006") <> "", """" & drDataPrint1.Item("tb1_J204006") & """", "")
+                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb1_J204006") <> "", """" & Replace(drDataPrint1.Item("tb1_J204006"), """", """""") & """", "")
                     strLINE = strLINE & "," & (Fix(Decimal.Parse(drDataPrint1.Item("tb1_J204406")) * 10000) / 10000) _
                                             .ToString("0.0000")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb1_J204106")
@@ -1062,7 +1062,7 @@ Partial Public Class FPDCLASSjcsv
                     strLINE = strLINE & "," & drDataPrint1.Item("tb1_J264106")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb1_J264506")
                     '18
-                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb1_J204007") <> "", """" & drDataPrint1.Item("tb1_J204007") & """", "")
+                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb1_J204007") <> "", """" & Replace(drDataPrint1.Item("tb1_J204007"), """", """""") & """", "")
                     strLINE = strLINE & "," & (Fix(Decimal.Parse(drDataPrint1.Item("tb1_J204407")) * 10000) / 10000) _
                                             .ToString("0.0000")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb1_J204107")
@@ -1072,7 +1072,7 @@ Partial Public Class FPDCLASSjcsv
                     strLINE = strLINE & "," & drDataPrint1.Item("tb1_J264107")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb1_J264507")
                     '19
-                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb1_J204008") <> "", """" & drDataPrint1.Item("tb1_J204008") & """", "")
+                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb1_J204008") <> "", """" & Replace(drDataPrint1.Item("tb1_J204008"), """", """""") & """", "")
                     strLINE = strLINE & "," & (Fix(Decimal.Parse(drDataPrint1.Item("tb1_J204408")) * 10000) / 10000) _
                                             .ToString("0.0000")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb1_J204108")
@@ -1082,7 +1082,7 @@ Partial Public Class FPDCLASSjcsv
                     strLINE = strLINE & "," & drDataPrint1.Item("tb1_J264108")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb1_J264508")
                     '20
-                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb1_J204009") <> "", """" & drDataPrint1.Item("tb1_J204009") & """", "")
+                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb1_J204009") <> "", """" & Replace(drDataPrint1.Item("tb1_J204009"), """", """""") & """", "")
                     strLINE = strLINE & "," & (Fix(Decimal.Parse(drDataPrint1.Item("tb1_J204409")) * 10000) / 10000) _
                                             .ToString("0.0000")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb1_J204109")
@@ -1113,7 +1113,7 @@ Partial Public Class FPDCLASSjcsv
                     strLINE = strLINE & "," & drDataPrint1.Item("tb2_J3631")
                     '--------------------
                     '23
-                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb2_J304001") <> "", """" & drDataPrint1.Item("tb2_J304001") & """", "")
+                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb2_J304001") <> "", """" & Replace(drDataPrint1.Item("tb2_J304001"), """", """""") & """", "")
                     ' This uses the same four-decimal cut as group 1. tb2 has seven of these
                     ' blocks for J3 and seven for J4, not nine.
                     strLINE = strLINE & "," & (Fix(Decimal.Parse(drDataPrint1.Item("tb2_J304401")) * 10000) / 10000) _
@@ -1125,7 +1125,7 @@ Partial Public Class FPDCLASSjcsv
                     strLINE = strLINE & "," & drDataPrint1.Item("tb2_J364101")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb2_J364501")
                     '24
-                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb2_J304002") <> "", """" & drDataPrint1.Item("tb2_J304002") & """", "")
+                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb2_J304002") <> "", """" & Replace(drDataPrint1.Item("tb2_J304002"), """", """""") & """", "")
                     strLINE = strLINE & "," & (Fix(Decimal.Parse(drDataPrint1.Item("tb2_J304402")) * 10000) / 10000) _
                                             .ToString("0.0000")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb2_J304102")
@@ -1135,7 +1135,7 @@ Partial Public Class FPDCLASSjcsv
                     strLINE = strLINE & "," & drDataPrint1.Item("tb2_J364102")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb2_J364502")
                     '25
-                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb2_J304003") <> "", """" & drDataPrint1.Item("tb2_J304003") & """", "")
+                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb2_J304003") <> "", """" & Replace(drDataPrint1.Item("tb2_J304003"), """", """""") & """", "")
                     strLINE = strLINE & "," & (Fix(Decimal.Parse(drDataPrint1.Item("tb2_J304403")) * 10000) / 10000) _
                                             .ToString("0.0000")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb2_J304103")
@@ -1145,7 +1145,7 @@ Partial Public Class FPDCLASSjcsv
                     strLINE = strLINE & "," & drDataPrint1.Item("tb2_J364103")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb2_J364503")
                     '26
-                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb2_J304004") <> "", """" & drDataPrint1.Item("tb2_J304004") & """", "")
+                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb2_J304004") <> "", """" & Replace(drDataPrint1.Item("tb2_J304004"), """", """""") & """", "")
                     strLINE = strLINE & "," & (Fix(Decimal.Parse(drDataPrint1.Item("tb2_J304404")) * 10000) / 10000) _
                                             .ToString("0.0000")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb2_J304104")
@@ -1155,7 +1155,7 @@ Partial Public Class FPDCLASSjcsv
                     strLINE = strLINE & "," & drDataPrint1.Item("tb2_J364104")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb2_J364504")
                     '27
-                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb2_J304005") <> "", """" & drDataPrint1.Item("tb2_J304005") & """", "")
+                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb2_J304005") <> "", """" & Replace(drDataPrint1.Item("tb2_J304005"), """", """""") & """", "")
                     strLINE = strLINE & "," & (Fix(Decimal.Parse(drDataPrint1.Item("tb2_J304405")) * 10000) / 10000) _
                                             .ToString("0.0000")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb2_J304105")
@@ -1165,7 +1165,7 @@ Partial Public Class FPDCLASSjcsv
                     strLINE = strLINE & "," & drDataPrint1.Item("tb2_J364105")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb2_J364505")
                     '28
-                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb2_J304006") <> "", """" & drDataPrint1.Item("tb2_J304006") & """", "")
+                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb2_J304006") <> "", """" & Replace(drDataPrint1.Item("tb2_J304006"), """", """""") & """", "")
                     strLINE = strLINE & "," & (Fix(Decimal.Parse(drDataPrint1.Item("tb2_J304406")) * 10000) / 10000) _
                                             .ToString("0.0000")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb2_J304106")
@@ -1175,7 +1175,7 @@ Partial Public Class FPDCLASSjcsv
                     strLINE = strLINE & "," & drDataPrint1.Item("tb2_J364106")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb2_J364506")
                     '29
-                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb2_J304007") <> "", """" & drDataPrint1.Item("tb2_J304007") & """", "")
+                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb2_J304007") <> "", """" & Replace(drDataPrint1.Item("tb2_J304007"), """", """""") & """", "")
                     strLINE = strLINE & "," & (Fix(Decimal.Parse(drDataPrint1.Item("tb2_J304407")) * 10000) / 10000) _
                                             .ToString("0.0000")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb2_J304107")
@@ -1206,7 +1206,7 @@ Partial Public Class FPDCLASSjcsv
                     strLINE = strLINE & "," & drDataPrint1.Item("tb2_J4631")
                     '--------------------
                     '32
-                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb2_J404001") <> "", """" & drDataPrint1.Item("tb2_J404001") & """", "")
+                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb2_J404001") <> "", """" & Replace(drDataPrint1.Item("tb2_J404001"), """", """""") & """", "")
                     strLINE = strLINE & "," & (Fix(Decimal.Parse(drDataPrint1.Item("tb2_J404401")) * 10000) / 10000) _
                                             .ToString("0.0000")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb2_J404101")
@@ -1216,7 +1216,7 @@ Partial Public Class FPDCLASSjcsv
                     strLINE = strLINE & "," & drDataPrint1.Item("tb2_J464101")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb2_J464501")
                     '33
-                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb2_J404002") <> "", """" & drDataPrint1.Item("tb2_J404002") & """", "")
+                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb2_J404002") <> "", """" & Replace(drDataPrint1.Item("tb2_J404002"), """", """""") & """", "")
                     strLINE = strLINE & "," & (Fix(Decimal.Parse(drDataPrint1.Item("tb2_J404402")) * 10000) / 10000) _
                                             .ToString("0.0000")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb2_J404102")
@@ -1226,7 +1226,7 @@ Partial Public Class FPDCLASSjcsv
                     strLINE = strLINE & "," & drDataPrint1.Item("tb2_J464102")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb2_J464502")
                     '34
-                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb2_J404003") <> "", """" & drDataPrint1.Item("tb2_J404003") & """", "")
+                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb2_J404003") <> "", """" & Replace(drDataPrint1.Item("tb2_J404003"), """", """""") & """", "")
                     strLINE = strLINE & "," & (Fix(Decimal.Parse(drDataPrint1.Item("tb2_J404403")) * 10000) / 10000) _
                                             .ToString("0.0000")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb2_J404103")
@@ -1236,7 +1236,7 @@ Partial Public Class FPDCLASSjcsv
                     strLINE = strLINE & "," & drDataPrint1.Item("tb2_J464103")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb2_J464503")
                     '35
-                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb2_J404004") <> "", """" & drDataPrint1.Item("tb2_J404004") & """", "")
+                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb2_J404004") <> "", """" & Replace(drDataPrint1.Item("tb2_J404004"), """", """""") & """", "")
                     strLINE = strLINE & "," & (Fix(Decimal.Parse(drDataPrint1.Item("tb2_J404404")) * 10000) / 10000) _
                                             .ToString("0.0000")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb2_J404104")
@@ -1246,7 +1246,7 @@ Partial Public Class FPDCLASSjcsv
                     strLINE = strLINE & "," & drDataPrint1.Item("tb2_J464104")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb2_J464504")
                     '36
-                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb2_J404005") <> "", """" & drDataPrint1.Item("tb2_J404005") & """", "")
+                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb2_J404005") <> "", """" & Replace(drDataPrint1.Item("tb2_J404005"), """", """""") & """", "")
                     strLINE = strLINE & "," & (Fix(Decimal.Parse(drDataPrint1.Item("tb2_J404405")) * 10000) / 10000) _
                                             .ToString("0.0000")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb2_J404105")
@@ -1256,7 +1256,7 @@ Partial Public Class FPDCLASSjcsv
                     strLINE = strLINE & "," & drDataPrint1.Item("tb2_J464105")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb2_J464505")
                     '37
-                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb2_J404006") <> "", """" & drDataPrint1.Item("tb2_J404006") & """", "")
+                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb2_J404006") <> "", """" & Replace(drDataPrint1.Item("tb2_J404006"), """", """""") & """", "")
                     strLINE = strLINE & "," & (Fix(Decimal.Parse(drDataPrint1.Item("tb2_J404406")) * 10000) / 10000) _
                                             .ToString("0.0000")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb2_J404106")
@@ -1266,7 +1266,7 @@ Partial Public Class FPDCLASSjcsv
                     strLINE = strLINE & "," & drDataPrint1.Item("tb2_J464106")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb2_J464506")
                     '38
-                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb2_J404007") <> "", """" & drDataPrint1.Item("tb2_J404007") & """", "")
+                    strLINE = strLINE & "," & If(drDataPrint1.Item("tb2_J404007") <> "", """" & Replace(drDataPrint1.Item("tb2_J404007"), """", """""") & """", "")
                     strLINE = strLINE & "," & (Fix(Decimal.Parse(drDataPrint1.Item("tb2_J404407")) * 10000) / 10000) _
                                             .ToString("0.0000")
                     strLINE = strLINE & "," & drDataPrint1.Item("tb2_J404107")

@@ -241,11 +241,11 @@ Partial Public Class FPDCLASSjcsv
                     OBJWRT = OBJWRT & "," & Val(R("tb1_HCD")).ToString("000")      '保険者ｺｰﾄﾞ
                     ' The name is looked up in 保険者マスタ by TCD and HCD. It is quoted only when
                     ' found; otherwise the field is left empty but still delimited.
-                    OBJWRT = OBJWRT & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & R("tb1_TCD") & " AND " & "HCD" & "=" & R("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & R("tb1_TCD") & " AND " & "HCD" & "=" & R("tb1_HCD")) & """", "")      '保険者名
+                    OBJWRT = OBJWRT & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & R("tb1_TCD") & " AND " & "HCD" & "=" & R("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & R("tb1_TCD") & " AND " & "HCD" & "=" & R("tb1_HCD")), """", """""") & """", "")      '保険者名
 
                     ' A label is quoted only when non-empty, so an empty label leaves a bare
                     ' comma.
-                    OBJWRT = OBJWRT & "," & If(R("tb1_J204001") <> "", """" & R("tb1_J204001") & """", "")       '年次ラベル
+                    OBJWRT = OBJWRT & "," & If(R("tb1_J204001") <> "", """" & Replace(R("tb1_J204001"), """", """""") & """", "")       '年次ラベル
                     ' Fix truncates toward zero at four decimals instead of rounding. For example,
                     ' 12.34567 becomes 12.3456 and -1.23459 becomes -1.2345. A value that
                     ' Decimal.Parse cannot read throws and fails the whole export.
@@ -258,7 +258,7 @@ Partial Public Class FPDCLASSjcsv
                     OBJWRT = OBJWRT & "," & R("tb1_J264101")        '順位総数
                     OBJWRT = OBJWRT & "," & R("tb1_J264501")        '順位総数
 
-                    OBJWRT = OBJWRT & "," & If(R("tb1_J204002") <> "", """" & R("tb1_J204002") & """", "")       '年次ラベル
+                    OBJWRT = OBJWRT & "," & If(R("tb1_J204002") <> "", """" & Replace(R("tb1_J204002"), """", """""") & """", "")       '年次ラベル
                     OBJWRT = OBJWRT & "," & (Fix(Decimal.Parse(R("tb1_J204402")) * 10000) / 10000).ToString("0.0000")     '年次データ
                     OBJWRT = OBJWRT & "," & R("tb1_J204102")     '年次順位
                     OBJWRT = OBJWRT & "," & R("tb1_J204502")   '順位総数
@@ -267,7 +267,7 @@ Partial Public Class FPDCLASSjcsv
                     OBJWRT = OBJWRT & "," & R("tb1_J264102")        '順位総数
                     OBJWRT = OBJWRT & "," & R("tb1_J264502")        '順位総数
 
-                    OBJWRT = OBJWRT & "," & If(R("tb1_J204003") <> "", """" & R("tb1_J204003") & """", "")       '年次ラベル
+                    OBJWRT = OBJWRT & "," & If(R("tb1_J204003") <> "", """" & Replace(R("tb1_J204003"), """", """""") & """", "")       '年次ラベル
                     OBJWRT = OBJWRT & "," & (Fix(Decimal.Parse(R("tb1_J204403")) * 10000) / 10000).ToString("0.0000")     '年次データ
                     OBJWRT = OBJWRT & "," & R("tb1_J204103")     '年次順位
                     OBJWRT = OBJWRT & "," & R("tb1_J204503")   '順位総数
@@ -276,7 +276,7 @@ Partial Public Class FPDCLASSjcsv
                     OBJWRT = OBJWRT & "," & R("tb1_J264103")        '順位総数
                     OBJWRT = OBJWRT & "," & R("tb1_J264503")        '順位総数
 
-                    OBJWRT = OBJWRT & "," & If(R("tb1_J204004") <> "", """" & R("tb1_J204004") & """", "")       '年次ラベル
+                    OBJWRT = OBJWRT & "," & If(R("tb1_J204004") <> "", """" & Replace(R("tb1_J204004"), """", """""") & """", "")       '年次ラベル
                     OBJWRT = OBJWRT & "," & (Fix(Decimal.Parse(R("tb1_J204404")) * 10000) / 10000).ToString("0.0000")     '年次データ
                     OBJWRT = OBJWRT & "," & R("tb1_J204104")     '年次順位
                     OBJWRT = OBJWRT & "," & R("tb1_J204504")   '順位総数
@@ -285,7 +285,7 @@ Partial Public Class FPDCLASSjcsv
                     OBJWRT = OBJWRT & "," & R("tb1_J264104")        '順位総数
                     OBJWRT = OBJWRT & "," & R("tb1_J264504")        '順位総数
 
-                    OBJWRT = OBJWRT & "," & If(R("tb1_J204005") <> "", """" & R("tb1_J204005") & """", "")       '年次ラベル
+                    OBJWRT = OBJWRT & "," & If(R("tb1_J204005") <> "", """" & Replace(R("tb1_J204005"), """", """""") & """", "")       '年次ラベル
                     OBJWRT = OBJWRT & "," & (Fix(Decimal.Parse(R("tb1_J204405")) * 10000) / 10000).ToString("0.0000")     '年次データ
                     OBJWRT = OBJWRT & "," & R("tb1_J204105")     '年次順位
                     OBJWRT = OBJWRT & "," & R("tb1_J204505")   '順位総数
@@ -294,7 +294,7 @@ Partial Public Class FPDCLASSjcsv
                     OBJWRT = OBJWRT & "," & R("tb1_J264105")        '順位総数
                     OBJWRT = OBJWRT & "," & R("tb1_J264505")        '順位総数
 
-                    OBJWRT = OBJWRT & "," & If(R("tb1_J204006") <> "", """" & R("tb1_J204006") & """", "")       '年次ラベル
+                    OBJWRT = OBJWRT & "," & If(R("tb1_J204006") <> "", """" & Replace(R("tb1_J204006"), """", """""") & """", "")       '年次ラベル
                     OBJWRT = OBJWRT & "," & (Fix(Decimal.Parse(R("tb1_J204406")) * 10000) / 10000).ToString("0.0000")     '年次データ
                     OBJWRT = OBJWRT & "," & R("tb1_J204106")     '年次順位
                     OBJWRT = OBJWRT & "," & R("tb1_J204506")   '順位総数
@@ -303,7 +303,7 @@ Partial Public Class FPDCLASSjcsv
                     OBJWRT = OBJWRT & "," & R("tb1_J264106")        '順位総数
                     OBJWRT = OBJWRT & "," & R("tb1_J264506")        '順位総数
 
-                    OBJWRT = OBJWRT & "," & If(R("tb1_J204007") <> "", """" & R("tb1_J204007") & """", "")       '年次ラベル
+                    OBJWRT = OBJWRT & "," & If(R("tb1_J204007") <> "", """" & Replace(R("tb1_J204007"), """", """""") & """", "")       '年次ラベル
                     OBJWRT = OBJWRT & "," & (Fix(Decimal.Parse(R("tb1_J204407")) * 10000) / 10000).ToString("0.0000")     '年次データ
                     OBJWRT = OBJWRT & "," & R("tb1_J204107")     '年次順位
                     OBJWRT = OBJWRT & "," & R("tb1_J204507")   '順位総数
@@ -312,7 +312,7 @@ Partial Public Class FPDCLASSjcsv
                     OBJWRT = OBJWRT & "," & R("tb1_J264107")        '順位総数
                     OBJWRT = OBJWRT & "," & R("tb1_J264507")        '順位総数
 
-                    OBJWRT = OBJWRT & "," & If(R("tb1_J204008") <> "", """" & R("tb1_J204008") & """", "")       '年次ラベル
+                    OBJWRT = OBJWRT & "," & If(R("tb1_J204008") <> "", """" & Replace(R("tb1_J204008"), """", """""") & """", "")       '年次ラベル
                     OBJWRT = OBJWRT & "," & (Fix(Decimal.Parse(R("tb1_J204408")) * 10000) / 10000).ToString("0.0000")     '年次データ
                     OBJWRT = OBJWRT & "," & R("tb1_J204108")     '年次順位
                     OBJWRT = OBJWRT & "," & R("tb1_J204508")   '順位総数
@@ -321,7 +321,7 @@ Partial Public Class FPDCLASSjcsv
                     OBJWRT = OBJWRT & "," & R("tb1_J264108")        '順位総数
                     OBJWRT = OBJWRT & "," & R("tb1_J264508")        '順位総数
 
-                    OBJWRT = OBJWRT & "," & If(R("tb1_J204009") <> "", """" & R("tb1_J204009") & """", "")       '年次ラベル
+                    OBJWRT = OBJWRT & "," & If(R("tb1_J204009") <> "", """" & Replace(R("tb1_J204009"), """", """""") & """", "")       '年次ラベル
                     OBJWRT = OBJWRT & "," & (Fix(Decimal.Parse(R("tb1_J204409")) * 10000) / 10000).ToString("0.0000")     '年次データ
                     OBJWRT = OBJWRT & "," & R("tb1_J204109")     '年次順位
                     OBJWRT = OBJWRT & "," & R("tb1_J204509")   '順位総数

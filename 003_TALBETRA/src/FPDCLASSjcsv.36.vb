@@ -273,14 +273,14 @@ Partial Public Class FPDCLASSjcsv
                     strLine = strLine & "," & Val(DBAccess("tb1_HCD")).ToString("000")
 
                     '保険者名
-                    strLine = strLine & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & DBAccess("tb1_TCD") & " AND " & "HCD" & "=" & DBAccess("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & DBAccess("tb1_TCD") & " AND " & "HCD" & "=" & DBAccess("tb1_HCD")) & """", "")
+                    strLine = strLine & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & DBAccess("tb1_TCD") & " AND " & "HCD" & "=" & DBAccess("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & DBAccess("tb1_TCD") & " AND " & "HCD" & "=" & DBAccess("tb1_HCD")), """", """""") & """", "")
 
                     'J1021
                     strLine = strLine & "," & DBAccess("tb1_J1021")
                     'J1031
                     strLine = strLine & "," & DBAccess("tb1_J1031")
                     'J1040
-                    strLine = strLine & "," & If(DBAccess("tb1_J104001") <> "", """" & DBAccess("tb1_J104001") & """", "")
+                    strLine = strLine & "," & If(DBAccess("tb1_J104001") <> "", """" & Replace(DBAccess("tb1_J104001"), """", """""") & """", "")
                     'J1044
                     strLine = strLine & "," & (Fix(Decimal.Parse(CStr(DBAccess("tb1_J104401"))) * 10000) / 10000).ToString("0.0000")
                     'J1041
@@ -288,7 +288,7 @@ Partial Public Class FPDCLASSjcsv
                     'J1045
                     strLine = strLine & "," & DBAccess("tb1_J104501")
                     'J1050
-                    strLine = strLine & "," & If(DBAccess("tb1_J104002") <> "", """" & DBAccess("tb1_J104002") & """", "")
+                    strLine = strLine & "," & If(DBAccess("tb1_J104002") <> "", """" & Replace(DBAccess("tb1_J104002"), """", """""") & """", "")
                     'J1054
                     strLine = strLine & "," & (Fix(Decimal.Parse(CStr(DBAccess("tb1_J104402"))) * 10000) / 10000).ToString("0.0000")
                     'J1051
@@ -296,7 +296,7 @@ Partial Public Class FPDCLASSjcsv
                     'J1055
                     strLine = strLine & "," & DBAccess("tb1_J104502")
                     'J1060
-                    strLine = strLine & "," & If(DBAccess("tb1_J104003") <> "", """" & DBAccess("tb1_J104003") & """", "")
+                    strLine = strLine & "," & If(DBAccess("tb1_J104003") <> "", """" & Replace(DBAccess("tb1_J104003"), """", """""") & """", "")
                     'J1064
                     strLine = strLine & "," & (Fix(Decimal.Parse(CStr(DBAccess("tb1_J104403"))) * 10000) / 10000).ToString("0.0000")
                     'J1061
@@ -305,7 +305,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine = strLine & "," & DBAccess("tb1_J104503")
 
                     'J1070
-                    strLine = strLine & "," & If(DBAccess("tb1_J104004") <> "", """" & DBAccess("tb1_J104004") & """", "")
+                    strLine = strLine & "," & If(DBAccess("tb1_J104004") <> "", """" & Replace(DBAccess("tb1_J104004"), """", """""") & """", "")
                     'J1074
                     strLine = strLine & "," & (Fix(Decimal.Parse(CStr(DBAccess("tb1_J104404"))) * 10000) / 10000).ToString("0.0000")
                     'J1071
@@ -313,7 +313,7 @@ Partial Public Class FPDCLASSjcsv
                     'J1075
                     strLine = strLine & "," & DBAccess("tb1_J104504")
                     'J1080
-                    strLine = strLine & "," & If(DBAccess("tb1_J104005") <> "", """" & DBAccess("tb1_J104005") & """", "")
+                    strLine = strLine & "," & If(DBAccess("tb1_J104005") <> "", """" & Replace(DBAccess("tb1_J104005"), """", """""") & """", "")
                     'J1084
                     strLine = strLine & "," & (Fix(Decimal.Parse(CStr(DBAccess("tb1_J104405"))) * 10000) / 10000).ToString("0.0000")
                     'J1081
@@ -321,7 +321,7 @@ Partial Public Class FPDCLASSjcsv
                     'J1085
                     strLine = strLine & "," & DBAccess("tb1_J104505")
                     'J1090
-                    strLine = strLine & "," & If(DBAccess("tb1_J104006") <> "", """" & DBAccess("tb1_J104006") & """", "")
+                    strLine = strLine & "," & If(DBAccess("tb1_J104006") <> "", """" & Replace(DBAccess("tb1_J104006"), """", """""") & """", "")
                     'J1094
                     strLine = strLine & "," & (Fix(Decimal.Parse(CStr(DBAccess("tb1_J104406"))) * 10000) / 10000).ToString("0.0000")
                     'J1091
@@ -329,7 +329,7 @@ Partial Public Class FPDCLASSjcsv
                     'J1095
                     strLine = strLine & "," & DBAccess("tb1_J104506")
                     'J1100
-                    strLine = strLine & "," & If(DBAccess("tb1_J104007") <> "", """" & DBAccess("tb1_J104007") & """", "")
+                    strLine = strLine & "," & If(DBAccess("tb1_J104007") <> "", """" & Replace(DBAccess("tb1_J104007"), """", """""") & """", "")
                     'J1104
                     strLine = strLine & "," & (Fix(Decimal.Parse(CStr(DBAccess("tb1_J104407"))) * 10000) / 10000).ToString("0.0000")
                     'J1101
@@ -337,7 +337,7 @@ Partial Public Class FPDCLASSjcsv
                     'J1105
                     strLine = strLine & "," & DBAccess("tb1_J104507")
                     'J1110
-                    strLine = strLine & "," & If(DBAccess("tb1_J104008") <> "", """" & DBAccess("tb1_J104008") & """", "")
+                    strLine = strLine & "," & If(DBAccess("tb1_J104008") <> "", """" & Replace(DBAccess("tb1_J104008"), """", """""") & """", "")
                     'J1114
                     strLine = strLine & "," & (Fix(Decimal.Parse(CStr(DBAccess("tb1_J104408"))) * 10000) / 10000).ToString("0.0000")
                     'J1111
@@ -345,7 +345,7 @@ Partial Public Class FPDCLASSjcsv
                     'J1115
                     strLine = strLine & "," & DBAccess("tb1_J104508")
                     'J1120
-                    strLine = strLine & "," & If(DBAccess("tb1_J104009") <> "", """" & DBAccess("tb1_J104009") & """", "")
+                    strLine = strLine & "," & If(DBAccess("tb1_J104009") <> "", """" & Replace(DBAccess("tb1_J104009"), """", """""") & """", "")
                     'J1124
                     strLine = strLine & "," & (Fix(Decimal.Parse(CStr(DBAccess("tb1_J104409"))) * 10000) / 10000).ToString("0.0000")
                     'J1121
@@ -366,7 +366,7 @@ Partial Public Class FPDCLASSjcsv
                     'J2031
                     strLine = strLine & "," & DBAccess("tb1_J2031")
                     'J2040
-                    strLine = strLine & "," & If(DBAccess("tb1_J204001") <> "", """" & DBAccess("tb1_J204001") & """", "")
+                    strLine = strLine & "," & If(DBAccess("tb1_J204001") <> "", """" & Replace(DBAccess("tb1_J204001"), """", """""") & """", "")
                     'J2044
                     strLine = strLine & "," & (Fix(Decimal.Parse(CStr(DBAccess("tb1_J204401"))) * 10000) / 10000).ToString("0.0000")
                     'J2041
@@ -374,7 +374,7 @@ Partial Public Class FPDCLASSjcsv
                     'J2045
                     strLine = strLine & "," & DBAccess("tb1_J204501")
                     'J2050
-                    strLine = strLine & "," & If(DBAccess("tb1_J204002") <> "", """" & DBAccess("tb1_J204002") & """", "")
+                    strLine = strLine & "," & If(DBAccess("tb1_J204002") <> "", """" & Replace(DBAccess("tb1_J204002"), """", """""") & """", "")
                     'J2054
                     strLine = strLine & "," & (Fix(Decimal.Parse(CStr(DBAccess("tb1_J204402"))) * 10000) / 10000).ToString("0.0000")
                     'J2051
@@ -382,7 +382,7 @@ Partial Public Class FPDCLASSjcsv
                     'J2055
                     strLine = strLine & "," & DBAccess("tb1_J204502")
                     'J2060
-                    strLine = strLine & "," & If(DBAccess("tb1_J204003") <> "", """" & DBAccess("tb1_J204003") & """", "")
+                    strLine = strLine & "," & If(DBAccess("tb1_J204003") <> "", """" & Replace(DBAccess("tb1_J204003"), """", """""") & """", "")
                     'J2064
                     strLine = strLine & "," & (Fix(Decimal.Parse(CStr(DBAccess("tb1_J204403"))) * 10000) / 10000).ToString("0.0000")
                     'J2061
@@ -391,7 +391,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine = strLine & "," & DBAccess("tb1_J204503")
 
                     'J2070
-                    strLine = strLine & "," & If(DBAccess("tb1_J204004") <> "", """" & DBAccess("tb1_J204004") & """", "")
+                    strLine = strLine & "," & If(DBAccess("tb1_J204004") <> "", """" & Replace(DBAccess("tb1_J204004"), """", """""") & """", "")
                     'J2074
                     strLine = strLine & "," & (Fix(Decimal.Parse(CStr(DBAccess("tb1_J204404"))) * 10000) / 10000).ToString("0.0000")
                     'J2071
@@ -399,7 +399,7 @@ Partial Public Class FPDCLASSjcsv
                     'J2075
                     strLine = strLine & "," & DBAccess("tb1_J204504")
                     'J2080
-                    strLine = strLine & "," & If(DBAccess("tb1_J204005") <> "", """" & DBAccess("tb1_J204005") & """", "")
+                    strLine = strLine & "," & If(DBAccess("tb1_J204005") <> "", """" & Replace(DBAccess("tb1_J204005"), """", """""") & """", "")
                     'J2084
                     strLine = strLine & "," & (Fix(Decimal.Parse(CStr(DBAccess("tb1_J204405"))) * 10000) / 10000).ToString("0.0000")
                     'J2081
@@ -407,7 +407,7 @@ Partial Public Class FPDCLASSjcsv
                     'J2085
                     strLine = strLine & "," & DBAccess("tb1_J204505")
                     'J2090
-                    strLine = strLine & "," & If(DBAccess("tb1_J204006") <> "", """" & DBAccess("tb1_J204006") & """", "")
+                    strLine = strLine & "," & If(DBAccess("tb1_J204006") <> "", """" & Replace(DBAccess("tb1_J204006"), """", """""") & """", "")
                     'J2094
                     strLine = strLine & "," & (Fix(Decimal.Parse(CStr(DBAccess("tb1_J204406"))) * 10000) / 10000).ToString("0.0000")
                     'J2091
@@ -415,7 +415,7 @@ Partial Public Class FPDCLASSjcsv
                     'J2095
                     strLine = strLine & "," & DBAccess("tb1_J204506")
                     'J2100
-                    strLine = strLine & "," & If(DBAccess("tb1_J204007") <> "", """" & DBAccess("tb1_J204007") & """", "")
+                    strLine = strLine & "," & If(DBAccess("tb1_J204007") <> "", """" & Replace(DBAccess("tb1_J204007"), """", """""") & """", "")
                     'J2104
                     strLine = strLine & "," & (Fix(Decimal.Parse(CStr(DBAccess("tb1_J204407"))) * 10000) / 10000).ToString("0.0000")
                     'J2101
@@ -423,7 +423,7 @@ Partial Public Class FPDCLASSjcsv
                     'J2105
                     strLine = strLine & "," & DBAccess("tb1_J204507")
                     'J2110
-                    strLine = strLine & "," & If(DBAccess("tb1_J204008") <> "", """" & DBAccess("tb1_J204008") & """", "")
+                    strLine = strLine & "," & If(DBAccess("tb1_J204008") <> "", """" & Replace(DBAccess("tb1_J204008"), """", """""") & """", "")
                     'J2114
                     strLine = strLine & "," & (Fix(Decimal.Parse(CStr(DBAccess("tb1_J204408"))) * 10000) / 10000).ToString("0.0000")
                     'J2111
@@ -431,7 +431,7 @@ Partial Public Class FPDCLASSjcsv
                     'J2115
                     strLine = strLine & "," & DBAccess("tb1_J204508")
                     'J2120
-                    strLine = strLine & "," & If(DBAccess("tb1_J204009") <> "", """" & DBAccess("tb1_J204009") & """", "")
+                    strLine = strLine & "," & If(DBAccess("tb1_J204009") <> "", """" & Replace(DBAccess("tb1_J204009"), """", """""") & """", "")
                     'J2124
                     strLine = strLine & "," & (Fix(Decimal.Parse(CStr(DBAccess("tb1_J204409"))) * 10000) / 10000).ToString("0.0000")
                     'J2121
@@ -452,7 +452,7 @@ Partial Public Class FPDCLASSjcsv
                     'J3031
                     strLine = strLine & "," & DBAccess("tb2_J3031")
                     'J3040
-                    strLine = strLine & "," & If(DBAccess("tb2_J304001") <> "", """" & DBAccess("tb2_J304001") & """", "")
+                    strLine = strLine & "," & If(DBAccess("tb2_J304001") <> "", """" & Replace(DBAccess("tb2_J304001"), """", """""") & """", "")
                     'J3044
                     strLine = strLine & "," & (Fix(Decimal.Parse(CStr(DBAccess("tb2_J304401"))) * 10000) / 10000).ToString("0.0000")
                     'J3041
@@ -460,7 +460,7 @@ Partial Public Class FPDCLASSjcsv
                     'J3045
                     strLine = strLine & "," & DBAccess("tb2_J304501")
                     'J3050
-                    strLine = strLine & "," & If(DBAccess("tb2_J304002") <> "", """" & DBAccess("tb2_J304002") & """", "")
+                    strLine = strLine & "," & If(DBAccess("tb2_J304002") <> "", """" & Replace(DBAccess("tb2_J304002"), """", """""") & """", "")
                     'J3054
                     strLine = strLine & "," & (Fix(Decimal.Parse(CStr(DBAccess("tb2_J304402"))) * 10000) / 10000).ToString("0.0000")
                     'J3051
@@ -468,7 +468,7 @@ Partial Public Class FPDCLASSjcsv
                     'J3055
                     strLine = strLine & "," & DBAccess("tb2_J304502")
                     'J3060
-                    strLine = strLine & "," & If(DBAccess("tb2_J304003") <> "", """" & DBAccess("tb2_J304003") & """", "")
+                    strLine = strLine & "," & If(DBAccess("tb2_J304003") <> "", """" & Replace(DBAccess("tb2_J304003"), """", """""") & """", "")
                     'J3064
                     strLine = strLine & "," & (Fix(Decimal.Parse(CStr(DBAccess("tb2_J304403"))) * 10000) / 10000).ToString("0.0000")
                     'J3061
@@ -477,7 +477,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine = strLine & "," & DBAccess("tb2_J304503")
 
                     'J3070
-                    strLine = strLine & "," & If(DBAccess("tb2_J304004") <> "", """" & DBAccess("tb2_J304004") & """", "")
+                    strLine = strLine & "," & If(DBAccess("tb2_J304004") <> "", """" & Replace(DBAccess("tb2_J304004"), """", """""") & """", "")
                     'J3074
                     strLine = strLine & "," & (Fix(Decimal.Parse(CStr(DBAccess("tb2_J304404"))) * 10000) / 10000).ToString("0.0000")
                     'J3071
@@ -485,7 +485,7 @@ Partial Public Class FPDCLASSjcsv
                     'J3075
                     strLine = strLine & "," & DBAccess("tb2_J304504")
                     'J3080
-                    strLine = strLine & "," & If(DBAccess("tb2_J304005") <> "", """" & DBAccess("tb2_J304005") & """", "")
+                    strLine = strLine & "," & If(DBAccess("tb2_J304005") <> "", """" & Replace(DBAccess("tb2_J304005"), """", """""") & """", "")
                     'J3084
                     strLine = strLine & "," & (Fix(Decimal.Parse(CStr(DBAccess("tb2_J304405"))) * 10000) / 10000).ToString("0.0000")
                     'J3081
@@ -493,7 +493,7 @@ Partial Public Class FPDCLASSjcsv
                     'J3085
                     strLine = strLine & "," & DBAccess("tb2_J304505")
                     'J3090
-                    strLine = strLine & "," & If(DBAccess("tb2_J304006") <> "", """" & DBAccess("tb2_J304006") & """", "")
+                    strLine = strLine & "," & If(DBAccess("tb2_J304006") <> "", """" & Replace(DBAccess("tb2_J304006"), """", """""") & """", "")
                     'J3094
                     strLine = strLine & "," & (Fix(Decimal.Parse(CStr(DBAccess("tb2_J304406"))) * 10000) / 10000).ToString("0.0000")
                     'J3091
@@ -501,7 +501,7 @@ Partial Public Class FPDCLASSjcsv
                     'J3095
                     strLine = strLine & "," & DBAccess("tb2_J304506")
                     'J3100
-                    strLine = strLine & "," & If(DBAccess("tb2_J304007") <> "", """" & DBAccess("tb2_J304007") & """", "")
+                    strLine = strLine & "," & If(DBAccess("tb2_J304007") <> "", """" & Replace(DBAccess("tb2_J304007"), """", """""") & """", "")
                     'J3104
                     strLine = strLine & "," & (Fix(Decimal.Parse(CStr(DBAccess("tb2_J304407"))) * 10000) / 10000).ToString("0.0000")
                     'J3101
@@ -523,7 +523,7 @@ Partial Public Class FPDCLASSjcsv
                     'J4031
                     strLine = strLine & "," & DBAccess("tb2_J4031")
                     'J4040
-                    strLine = strLine & "," & If(DBAccess("tb2_J404001") <> "", """" & DBAccess("tb2_J404001") & """", "")
+                    strLine = strLine & "," & If(DBAccess("tb2_J404001") <> "", """" & Replace(DBAccess("tb2_J404001"), """", """""") & """", "")
                     'J4044
                     strLine = strLine & "," & (Fix(Decimal.Parse(CStr(DBAccess("tb2_J404401"))) * 10000) / 10000).ToString("0.0000")
                     'J4041
@@ -531,7 +531,7 @@ Partial Public Class FPDCLASSjcsv
                     'J4045
                     strLine = strLine & "," & DBAccess("tb2_J404501")
                     'J4050
-                    strLine = strLine & "," & If(DBAccess("tb2_J404002") <> "", """" & DBAccess("tb2_J404002") & """", "")
+                    strLine = strLine & "," & If(DBAccess("tb2_J404002") <> "", """" & Replace(DBAccess("tb2_J404002"), """", """""") & """", "")
                     'J4054
                     strLine = strLine & "," & (Fix(Decimal.Parse(CStr(DBAccess("tb2_J404402"))) * 10000) / 10000).ToString("0.0000")
                     'J4051
@@ -539,7 +539,7 @@ Partial Public Class FPDCLASSjcsv
                     'J4055
                     strLine = strLine & "," & DBAccess("tb2_J404502")
                     'J4060
-                    strLine = strLine & "," & If(DBAccess("tb2_J404003") <> "", """" & DBAccess("tb2_J404003") & """", "")
+                    strLine = strLine & "," & If(DBAccess("tb2_J404003") <> "", """" & Replace(DBAccess("tb2_J404003"), """", """""") & """", "")
                     'J4064
                     strLine = strLine & "," & (Fix(Decimal.Parse(CStr(DBAccess("tb2_J404403"))) * 10000) / 10000).ToString("0.0000")
                     'J4061
@@ -548,7 +548,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine = strLine & "," & DBAccess("tb2_J404503")
 
                     'J4070
-                    strLine = strLine & "," & If(DBAccess("tb2_J404004") <> "", """" & DBAccess("tb2_J404004") & """", "")
+                    strLine = strLine & "," & If(DBAccess("tb2_J404004") <> "", """" & Replace(DBAccess("tb2_J404004"), """", """""") & """", "")
                     'J4074
                     strLine = strLine & "," & (Fix(Decimal.Parse(CStr(DBAccess("tb2_J404404"))) * 10000) / 10000).ToString("0.0000")
                     'J4071
@@ -556,7 +556,7 @@ Partial Public Class FPDCLASSjcsv
                     'J4075
                     strLine = strLine & "," & DBAccess("tb2_J404504")
                     'J4080
-                    strLine = strLine & "," & If(DBAccess("tb2_J404005") <> "", """" & DBAccess("tb2_J404005") & """", "")
+                    strLine = strLine & "," & If(DBAccess("tb2_J404005") <> "", """" & Replace(DBAccess("tb2_J404005"), """", """""") & """", "")
                     'J4084
                     strLine = strLine & "," & (Fix(Decimal.Parse(CStr(DBAccess("tb2_J404405"))) * 10000) / 10000).ToString("0.0000")
                     'J4081
@@ -564,7 +564,7 @@ Partial Public Class FPDCLASSjcsv
                     'J4085
                     strLine = strLine & "," & DBAccess("tb2_J404505")
                     'J4090
-                    strLine = strLine & "," & If(DBAccess("tb2_J404006") <> "", """" & DBAccess("tb2_J404006") & """", "")
+                    strLine = strLine & "," & If(DBAccess("tb2_J404006") <> "", """" & Replace(DBAccess("tb2_J404006"), """", """""") & """", "")
                     'J4094
                     strLine = strLine & "," & (Fix(Decimal.Parse(CStr(DBAccess("tb2_J404406"))) * 10000) / 10000).ToString("0.0000")
                     'J4091
@@ -572,7 +572,7 @@ Partial Public Class FPDCLASSjcsv
                     'J4095
                     strLine = strLine & "," & DBAccess("tb2_J404506")
                     'J4100
-                    strLine = strLine & "," & If(DBAccess("tb2_J404007") <> "", """" & DBAccess("tb2_J404007") & """", "")
+                    strLine = strLine & "," & If(DBAccess("tb2_J404007") <> "", """" & Replace(DBAccess("tb2_J404007"), """", """""") & """", "")
                     'J4104
                     strLine = strLine & "," & (Fix(Decimal.Parse(CStr(DBAccess("tb2_J404407"))) * 10000) / 10000).ToString("0.0000")
                     'J4101

@@ -150,11 +150,11 @@ Partial Public Class FPDCLASSjcsv
                     strOUT = strOUT & "," & Val(myReader("tb1_HCD")).ToString("000")
                     ' The master is looked up twice per row. The name is quoted only when one is
                     ' found; otherwise the field is left empty rather than "".
-                    strOUT = strOUT & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & myReader("tb1_TCD") & " AND " & "HCD" & "=" & myReader("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & myReader("tb1_TCD") & " AND " & "HCD" & "=" & myReader("tb1_HCD")) & """", "")
+                    strOUT = strOUT & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & myReader("tb1_TCD") & " AND " & "HCD" & "=" & myReader("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & myReader("tb1_TCD") & " AND " & "HCD" & "=" & myReader("tb1_HCD")), """", """""") & """", "")
                     strOUT = strOUT & ","      '"J2040" ‵J204001‵ As tb1_J204001" 機関コード
                     ' Institution codes are quoted only when present. The counts and amounts
                     ' around them are written unquoted, as the reader returns them.
-                    strOUT = strOUT & If(myReader("tb1_J204001") <> "", """" & myReader("tb1_J204001") & """", "")
+                    strOUT = strOUT & If(myReader("tb1_J204001") <> "", """" & Replace(myReader("tb1_J204001"), """", """""") & """", "")
                     ' Fix truncates toward zero to four decimals instead of rounding. For example,
                     ' 12.34567 becomes 123456.7, then 123456, then "12.3456", and -1.23456 becomes
                     ' "-1.2345". A value that is not a number makes Decimal.Parse throw, which
@@ -162,35 +162,35 @@ Partial Public Class FPDCLASSjcsv
                     strOUT = strOUT & "," & (Fix(Decimal.Parse(myReader("tb1_J204401")) * 10000) / 10000).ToString("0.0000")    '"J2044" ‵J204401‵ As tb1_J204401" 対象人員 単位千人
                     strOUT = strOUT & "," & myReader("tb1_J204101")  '"J2041" ‵J204101‵ As tb1_J204101" 　医療費　円
                     strOUT = strOUT & "," & myReader("tb1_J204501")  '"J2045" ‵J204501‵ As tb1_J204501" 　点検有無
-                    strOUT = strOUT & "," & If(myReader("tb1_J204002") <> "", """" & myReader("tb1_J204002") & """", "")      '"J2050" ‵J204002‵ As tb1_J204002" 
+                    strOUT = strOUT & "," & If(myReader("tb1_J204002") <> "", """" & Replace(myReader("tb1_J204002"), """", """""") & """", "")      '"J2050" ‵J204002‵ As tb1_J204002" 
                     strOUT = strOUT & "," & (Fix(Decimal.Parse(myReader("tb1_J204402")) * 10000) / 10000).ToString("0.0000")    '"J2054" ‵J204402‵ As tb1_J204402" 
                     strOUT = strOUT & "," & myReader("tb1_J204102")    '"J2051" ‵J204102‵ As tb1_J204102" 
                     strOUT = strOUT & "," & myReader("tb1_J204502")    '"J2055" ‵J204502‵ As tb1_J204502" 
-                    strOUT = strOUT & "," & If(myReader("tb1_J204003") <> "", """" & myReader("tb1_J204003") & """", "")      '"J2060" ‵J204003‵ As tb1_J204003" 
+                    strOUT = strOUT & "," & If(myReader("tb1_J204003") <> "", """" & Replace(myReader("tb1_J204003"), """", """""") & """", "")      '"J2060" ‵J204003‵ As tb1_J204003" 
                     strOUT = strOUT & "," & (Fix(Decimal.Parse(myReader("tb1_J204403")) * 10000) / 10000).ToString("0.0000")  '"J2064" ‵J204403‵ As tb1_J204403" 
                     strOUT = strOUT & "," & myReader("tb1_J204103")   '"J2061" ‵J204103‵ As tb1_J204103" 
                     strOUT = strOUT & "," & myReader("tb1_J204503")    '"J2065" ‵J204503‵ As tb1_J204503" 
-                    strOUT = strOUT & "," & If(myReader("tb1_J204004") <> "", """" & myReader("tb1_J204004") & """", "")      '"J2070" ‵J204004‵ As tb1_J204004" 
+                    strOUT = strOUT & "," & If(myReader("tb1_J204004") <> "", """" & Replace(myReader("tb1_J204004"), """", """""") & """", "")      '"J2070" ‵J204004‵ As tb1_J204004" 
                     strOUT = strOUT & "," & (Fix(Decimal.Parse(myReader("tb1_J204404")) * 10000) / 10000).ToString("0.0000")  '"J2074" ‵J204404‵ As tb1_J204404" 
                     strOUT = strOUT & "," & myReader("tb1_J204104")    '"J2071" ‵J204104‵ As tb1_J204104" 
                     strOUT = strOUT & "," & myReader("tb1_J204504")    '"J2075" ‵J204504‵ As tb1_J204504" 
-                    strOUT = strOUT & "," & If(myReader("tb1_J204005") <> "", """" & myReader("tb1_J204005") & """", "")      '"J2080" ‵J204005‵ As tb1_J204005" 
+                    strOUT = strOUT & "," & If(myReader("tb1_J204005") <> "", """" & Replace(myReader("tb1_J204005"), """", """""") & """", "")      '"J2080" ‵J204005‵ As tb1_J204005" 
                     strOUT = strOUT & "," & (Fix(Decimal.Parse(myReader("tb1_J204405")) * 10000) / 10000).ToString("0.0000")  '"J2084" ‵J204405‵ As tb1_J204405" 
                     strOUT = strOUT & "," & myReader("tb1_J204105")    '"J2081" ‵J204105‵ As tb1_J204105" 
                     strOUT = strOUT & "," & myReader("tb1_J204505")    '"J2085" ‵J204505‵ As tb1_J204505" 
-                    strOUT = strOUT & "," & If(myReader("tb1_J204006") <> "", """" & myReader("tb1_J204006") & """", "")      '"J2090" ‵J204006‵ As tb1_J204006" 
+                    strOUT = strOUT & "," & If(myReader("tb1_J204006") <> "", """" & Replace(myReader("tb1_J204006"), """", """""") & """", "")      '"J2090" ‵J204006‵ As tb1_J204006" 
                     strOUT = strOUT & "," & (Fix(Decimal.Parse(myReader("tb1_J204406")) * 10000) / 10000).ToString("0.0000")  '"J2094" ‵J204406‵ As tb1_J204406" 
                     strOUT = strOUT & "," & myReader("tb1_J204106")    '"J2091" ‵J204106‵ As tb1_J204106" 
                     strOUT = strOUT & "," & myReader("tb1_J204506")    '"J2095" ‵J204506‵ As tb1_J204506" 
-                    strOUT = strOUT & "," & If(myReader("tb1_J204007") <> "", """" & myReader("tb1_J204007") & """", "")      '"J2100" ‵J204007‵ As tb1_J204007" 
+                    strOUT = strOUT & "," & If(myReader("tb1_J204007") <> "", """" & Replace(myReader("tb1_J204007"), """", """""") & """", "")      '"J2100" ‵J204007‵ As tb1_J204007" 
                     strOUT = strOUT & "," & (Fix(Decimal.Parse(myReader("tb1_J204407")) * 10000) / 10000).ToString("0.0000")  '"J2104" ‵J204407‵ As tb1_J204407" 
                     strOUT = strOUT & "," & myReader("tb1_J204107")   '"J2101" ‵J204107‵ As tb1_J204107" 
                     strOUT = strOUT & "," & myReader("tb1_J204507")    '"J2105" ‵J204507‵ As tb1_J204507" 
-                    strOUT = strOUT & "," & If(myReader("tb1_J204008") <> "", """" & myReader("tb1_J204008") & """", "")      '"J2110" ‵J204008‵ As tb1_J204008" 
+                    strOUT = strOUT & "," & If(myReader("tb1_J204008") <> "", """" & Replace(myReader("tb1_J204008"), """", """""") & """", "")      '"J2110" ‵J204008‵ As tb1_J204008" 
                     strOUT = strOUT & "," & (Fix(Decimal.Parse(myReader("tb1_J204408")) * 10000) / 10000).ToString("0.0000")   '"J2114" ‵J204408‵ As tb1_J204408" 
                     strOUT = strOUT & "," & myReader("tb1_J204108")    '"J2111" ‵J204108‵ As tb1_J204108" 
                     strOUT = strOUT & "," & myReader("tb1_J204508")    '"J2115" ‵J204508‵ As tb1_J204508" 
-                    strOUT = strOUT & "," & If(myReader("tb1_J204009") <> "", """" & myReader("tb1_J204009") & """", "")      '"J2120" ‵J204009‵ As tb1_J204009" 
+                    strOUT = strOUT & "," & If(myReader("tb1_J204009") <> "", """" & Replace(myReader("tb1_J204009"), """", """""") & """", "")      '"J2120" ‵J204009‵ As tb1_J204009" 
                     strOUT = strOUT & "," & (Fix(Decimal.Parse(myReader("tb1_J204409")) * 10000) / 10000).ToString("0.0000")  '"J2124" ‵J204409‵ As tb1_J204409" 
                     strOUT = strOUT & "," & myReader("tb1_J204109")   '"J2121" ‵J204109‵ As tb1_J204109" 
                     strOUT = strOUT & "," & myReader("tb1_J204509")    '"J2125" ‵J204509‵ As tb1_J204509" 

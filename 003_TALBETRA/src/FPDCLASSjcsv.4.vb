@@ -272,7 +272,7 @@ Partial Public Class FPDCLASSjcsv
                     wstr &= "," & Val(ds("tb1_HCD")).ToString("000")
                     ' The name is quoted only when the lookup returns text. An unknown insurer
                     ' leaves an empty, unquoted field, so the column count stays the same.
-                    wstr &= "," & If(Refer("保険者マスタ", "HNM", "TCD=" & ds("tb1_TCD") & " AND " & "HCD" & "=" & ds("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & ds("tb1_TCD") & " AND " & "HCD" & "=" & ds("tb1_HCD")) & """", "")
+                    wstr &= "," & If(Refer("保険者マスタ", "HNM", "TCD=" & ds("tb1_TCD") & " AND " & "HCD" & "=" & ds("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & ds("tb1_TCD") & " AND " & "HCD" & "=" & ds("tb1_HCD")), """", """""") & """", "")
                     ' Numeric fields are written unquoted, as returned by the reader.
                     wstr &= "," & ds("tb1_J0091")
                     wstr &= "," & ds("tb1_J0092")

@@ -447,7 +447,7 @@ Partial Public Class FPDCLASSjcsv
                     ' The master lookup runs twice for each row, once to test and once to write.
                     ' The name is quoted only when found, and the field is left empty when there
                     ' is no master row.
-                    strLine += "," + If(Refer("保険者マスタ", "HNM", "TCD=" & ds("tb1_TCD") & " AND " & "HCD" & "=" & ds("tb1_HCD")) <> "", """" + Refer("保険者マスタ", "HNM", "TCD=" & ds("tb1_TCD") & " AND " & "HCD" & "=" & ds("tb1_HCD")) + """", "")
+                    strLine += "," + If(Refer("保険者マスタ", "HNM", "TCD=" & ds("tb1_TCD") & " AND " & "HCD" & "=" & ds("tb1_HCD")) <> "", """" + Replace(Refer("保険者マスタ", "HNM", "TCD=" & ds("tb1_TCD") & " AND " & "HCD" & "=" & ds("tb1_HCD")), """", """""") + """", "")
 
                     ' Numeric columns are concatenated as they come from the reader, with no
                     ' quoting or fixed format.
@@ -459,7 +459,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine += "," & ds("tb1_J2631")
                     ' Text fields are quoted only when non-empty; an empty value becomes an empty
                     ' field with no quotes.
-                    strLine += "," & If(ds("tb1_J204001") <> "", """" & ds("tb1_J204001") & """", "")
+                    strLine += "," & If(ds("tb1_J204001") <> "", """" & Replace(ds("tb1_J204001"), """", """""") & """", "")
                     ' Truncates toward zero to four decimals instead of rounding, then always
                     ' prints four places. For example, 0.12349 gives "0.1234", -0.12349 gives
                     ' "-0.1234" and 2 gives "2.0000". An empty or non-numeric value makes
@@ -471,7 +471,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine += "," & ds("tb1_J234501")
                     strLine += "," & ds("tb1_J264101")
                     strLine += "," & ds("tb1_J264501")
-                    strLine += "," & If(ds("tb1_J204002") <> "", """" & ds("tb1_J204002") & """", "")
+                    strLine += "," & If(ds("tb1_J204002") <> "", """" & Replace(ds("tb1_J204002"), """", """""") & """", "")
                     strLine += "," & (Fix(Decimal.Parse(ds("tb1_J204402")) * 10000) / 10000).ToString("0.0000")
                     strLine += "," & ds("tb1_J204102")
                     strLine += "," & ds("tb1_J204502")
@@ -479,7 +479,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine += "," & ds("tb1_J234502")
                     strLine += "," & ds("tb1_J264102")
                     strLine += "," & ds("tb1_J264502")
-                    strLine += "," & If(ds("tb1_J204003") <> "", """" & ds("tb1_J204003") & """", "")
+                    strLine += "," & If(ds("tb1_J204003") <> "", """" & Replace(ds("tb1_J204003"), """", """""") & """", "")
                     strLine += "," & (Fix(Decimal.Parse(ds("tb1_J204403")) * 10000) / 10000).ToString("0.0000")
                     strLine += "," & ds("tb1_J204103")
                     strLine += "," & ds("tb1_J204503")
@@ -487,7 +487,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine += "," & ds("tb1_J234503")
                     strLine += "," & ds("tb1_J264103")
                     strLine += "," & ds("tb1_J264503")
-                    strLine += "," & If(ds("tb1_J204004") <> "", """" & ds("tb1_J204004") & """", "")
+                    strLine += "," & If(ds("tb1_J204004") <> "", """" & Replace(ds("tb1_J204004"), """", """""") & """", "")
                     strLine += "," & (Fix(Decimal.Parse(ds("tb1_J204404")) * 10000) / 10000).ToString("0.0000")
                     strLine += "," & ds("tb1_J204104")
                     strLine += "," & ds("tb1_J204504")
@@ -495,7 +495,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine += "," & ds("tb1_J234504")
                     strLine += "," & ds("tb1_J264104")
                     strLine += "," & ds("tb1_J264504")
-                    strLine += "," & If(ds("tb1_J204005") <> "", """" & ds("tb1_J204005") & """", "")
+                    strLine += "," & If(ds("tb1_J204005") <> "", """" & Replace(ds("tb1_J204005"), """", """""") & """", "")
                     strLine += "," & (Fix(Decimal.Parse(ds("tb1_J204405")) * 10000) / 10000).ToString("0.0000")
                     strLine += "," & ds("tb1_J204105")
                     strLine += "," & ds("tb1_J204505")
@@ -503,7 +503,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine += "," & ds("tb1_J234505")
                     strLine += "," & ds("tb1_J264105")
                     strLine += "," & ds("tb1_J264505")
-                    strLine += "," & If(ds("tb1_J204006") <> "", """" & ds("tb1_J204006") & """", "")
+                    strLine += "," & If(ds("tb1_J204006") <> "", """" & Replace(ds("tb1_J204006"), """", """""") & """", "")
                     strLine += "," & (Fix(Decimal.Parse(ds("tb1_J204406")) * 10000) / 10000).ToString("0.0000")
                     strLine += "," & ds("tb1_J204106")
                     strLine += "," & ds("tb1_J204506")
@@ -511,7 +511,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine += "," & ds("tb1_J234506")
                     strLine += "," & ds("tb1_J264106")
                     strLine += "," & ds("tb1_J264506")
-                    strLine += "," & If(ds("tb1_J204007") <> "", """" & ds("tb1_J204007") & """", "")
+                    strLine += "," & If(ds("tb1_J204007") <> "", """" & Replace(ds("tb1_J204007"), """", """""") & """", "")
                     strLine += "," & (Fix(Decimal.Parse(ds("tb1_J204407")) * 10000) / 10000).ToString("0.0000")
                     strLine += "," & ds("tb1_J204107")
                     strLine += "," & ds("tb1_J204507")
@@ -542,7 +542,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine += "," & ds("tb2_J3331")
                     strLine += "," & ds("tb2_J3631")
 
-                    strLine += "," & If(ds("tb2_J304001") <> "", """" & ds("tb2_J304001") & """", "")
+                    strLine += "," & If(ds("tb2_J304001") <> "", """" & Replace(ds("tb2_J304001"), """", """""") & """", "")
                     strLine += "," & (Fix(Decimal.Parse(ds("tb2_J304401")) * 10000) / 10000).ToString("0.0000")
                     strLine += "," & ds("tb2_J304101")
                     strLine += "," & ds("tb2_J304501")
@@ -551,7 +551,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine += "," & ds("tb2_J364101")
                     strLine += "," & ds("tb2_J364501")
 
-                    strLine += "," & If(ds("tb2_J304002") <> "", """" & ds("tb2_J304002") & """", "")
+                    strLine += "," & If(ds("tb2_J304002") <> "", """" & Replace(ds("tb2_J304002"), """", """""") & """", "")
                     strLine += "," & (Fix(Decimal.Parse(ds("tb2_J304402")) * 10000) / 10000).ToString("0.0000")
                     strLine += "," & ds("tb2_J304102")
                     strLine += "," & ds("tb2_J304502")
@@ -560,7 +560,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine += "," & ds("tb2_J364102")
                     strLine += "," & ds("tb2_J364502")
 
-                    strLine += "," & If(ds("tb2_J304003") <> "", """" & ds("tb2_J304003") & """", "")
+                    strLine += "," & If(ds("tb2_J304003") <> "", """" & Replace(ds("tb2_J304003"), """", """""") & """", "")
                     strLine += "," & (Fix(Decimal.Parse(ds("tb2_J304403")) * 10000) / 10000).ToString("0.0000")
                     strLine += "," & ds("tb2_J304103")
                     strLine += "," & ds("tb2_J304503")
@@ -569,7 +569,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine += "," & ds("tb2_J364103")
                     strLine += "," & ds("tb2_J364503")
 
-                    strLine += "," & If(ds("tb2_J304004") <> "", """" & ds("tb2_J304004") & """", "")
+                    strLine += "," & If(ds("tb2_J304004") <> "", """" & Replace(ds("tb2_J304004"), """", """""") & """", "")
                     strLine += "," & (Fix(Decimal.Parse(ds("tb2_J304404")) * 10000) / 10000).ToString("0.0000")
                     strLine += "," & ds("tb2_J304104")
                     strLine += "," & ds("tb2_J304504")
@@ -578,7 +578,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine += "," & ds("tb2_J364104")
                     strLine += "," & ds("tb2_J364504")
 
-                    strLine += "," & If(ds("tb2_J304005") <> "", """" & ds("tb2_J304005") & """", "")
+                    strLine += "," & If(ds("tb2_J304005") <> "", """" & Replace(ds("tb2_J304005"), """", """""") & """", "")
                     strLine += "," & (Fix(Decimal.Parse(ds("tb2_J304405")) * 10000) / 10000).ToString("0.0000")
                     strLine += "," & ds("tb2_J304105")
                     strLine += "," & ds("tb2_J304505")
@@ -587,7 +587,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine += "," & ds("tb2_J364105")
                     strLine += "," & ds("tb2_J364505")
 
-                    strLine += "," & If(ds("tb2_J304006") <> "", """" & ds("tb2_J304006") & """", "")
+                    strLine += "," & If(ds("tb2_J304006") <> "", """" & Replace(ds("tb2_J304006"), """", """""") & """", "")
                     strLine += "," & (Fix(Decimal.Parse(ds("tb2_J304406")) * 10000) / 10000).ToString("0.0000")
                     strLine += "," & ds("tb2_J304106")
                     strLine += "," & ds("tb2_J304506")
@@ -596,7 +596,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine += "," & ds("tb2_J364106")
                     strLine += "," & ds("tb2_J364506")
 
-                    strLine += "," & If(ds("tb2_J304007") <> "", """" & ds("tb2_J304007") & """", "")
+                    strLine += "," & If(ds("tb2_J304007") <> "", """" & Replace(ds("tb2_J304007"), """", """""") & """", "")
                     strLine += "," & (Fix(Decimal.Parse(ds("tb2_J304407")) * 10000) / 10000).ToString("0.0000")
                     strLine += "," & ds("tb2_J304107")
                     strLine += "," & ds("tb2_J304507")

@@ -434,10 +434,10 @@ Partial Public Class FPDCLASSjcsv
                                                "HNM", _
                                                "TCD=" & dbReader("tb1_TCD") & " AND " & _
                                                "HCD" & "=" & dbReader("tb1_HCD")) <> "", _
-                                               """" & Refer("保険者マスタ", _
+                                               """" & Replace(Refer("保険者マスタ", _
                                                "HNM", _
                                                "TCD=" & dbReader("tb1_TCD") & " AND " & _
-                                               "HCD" & "=" & dbReader("tb1_HCD")) & """", "")
+                                               "HCD" & "=" & dbReader("tb1_HCD")), """", """""") & """", "")
 
                     strDATA += "," & dbReader("tb1_J2021")
                     strDATA += "," & dbReader("tb1_J2321")
@@ -449,7 +449,7 @@ Partial Public Class FPDCLASSjcsv
                     ' The text field of each group is quoted only when non-empty; an empty value
                     ' leaves an empty field. The numeric fields around it are written unquoted, as
                     ' read.
-                    strDATA += "," & If(dbReader("tb1_J204001") <> "", """" & dbReader("tb1_J204001") & """", "")
+                    strDATA += "," & If(dbReader("tb1_J204001") <> "", """" & Replace(dbReader("tb1_J204001"), """", """""") & """", "")
                     ' Truncates toward zero to four decimals instead of rounding, then always
                     ' prints four places. For example, 1.23456789 times 10000 is 12345.6789, Fix
                     ' gives 12345, and the field is "1.2345"; -1.23456 gives "-1.2345".
@@ -463,7 +463,7 @@ Partial Public Class FPDCLASSjcsv
                     strDATA += "," & dbReader("tb1_J264101")
                     strDATA += "," & dbReader("tb1_J264501")
 
-                    strDATA += "," & If(dbReader("tb1_J204002") <> "", """" & dbReader("tb1_J204002") & """", "")
+                    strDATA += "," & If(dbReader("tb1_J204002") <> "", """" & Replace(dbReader("tb1_J204002"), """", """""") & """", "")
                     strDATA += "," & ((Fix(Decimal.Parse(dbReader("tb1_J204402")) * 10000)) / 10000).ToString("0.0000")
                     strDATA += "," & dbReader("tb1_J204102")
                     strDATA += "," & dbReader("tb1_J204502")
@@ -472,7 +472,7 @@ Partial Public Class FPDCLASSjcsv
                     strDATA += "," & dbReader("tb1_J264102")
                     strDATA += "," & dbReader("tb1_J264502")
 
-                    strDATA += "," & If(dbReader("tb1_J204003") <> "", """" & dbReader("tb1_J204003") & """", "")
+                    strDATA += "," & If(dbReader("tb1_J204003") <> "", """" & Replace(dbReader("tb1_J204003"), """", """""") & """", "")
                     strDATA += "," & ((Fix(Decimal.Parse(dbReader("tb1_J204403")) * 10000)) / 10000).ToString("0.0000")
                     strDATA += "," & dbReader("tb1_J204103")
                     strDATA += "," & dbReader("tb1_J204503")
@@ -481,7 +481,7 @@ Partial Public Class FPDCLASSjcsv
                     strDATA += "," & dbReader("tb1_J264103")
                     strDATA += "," & dbReader("tb1_J264503")
 
-                    strDATA += "," & If(dbReader("tb1_J204004") <> "", """" & dbReader("tb1_J204004") & """", "")
+                    strDATA += "," & If(dbReader("tb1_J204004") <> "", """" & Replace(dbReader("tb1_J204004"), """", """""") & """", "")
                     strDATA += "," & ((Fix(Decimal.Parse(dbReader("tb1_J204404")) * 10000)) / 10000).ToString("0.0000")
                     strDATA += "," & dbReader("tb1_J204104")
                     strDATA += "," & dbReader("tb1_J204504")
@@ -490,7 +490,7 @@ Partial Public Class FPDCLASSjcsv
                     strDATA += "," & dbReader("tb1_J264104")
                     strDATA += "," & dbReader("tb1_J264504")
 
-                    strDATA += "," & If(dbReader("tb1_J204005") <> "", """" & dbReader("tb1_J204005") & """", "")
+                    strDATA += "," & If(dbReader("tb1_J204005") <> "", """" & Replace(dbReader("tb1_J204005"), """", """""") & """", "")
                     strDATA += "," & ((Fix(Decimal.Parse(dbReader("tb1_J204405")) * 10000)) / 10000).ToString("0.0000")
                     strDATA += "," & dbReader("tb1_J204105")
                     strDATA += "," & dbReader("tb1_J204505")
@@ -499,7 +499,7 @@ Partial Public Class FPDCLASSjcsv
                     strDATA += "," & dbReader("tb1_J264105")
                     strDATA += "," & dbReader("tb1_J264505")
 
-                    strDATA += "," & If(dbReader("tb1_J204006") <> "", """" & dbReader("tb1_J204006") & """", "")
+                    strDATA += "," & If(dbReader("tb1_J204006") <> "", """" & Replace(dbReader("tb1_J204006"), """", """""") & """", "")
                     strDATA += "," & ((Fix(Decimal.Parse(dbReader("tb1_J204406")) * 10000)) / 10000).ToString("0.0000")
                     strDATA += "," & dbReader("tb1_J204106")
                     strDATA += "," & dbReader("tb1_J204506")
@@ -508,7 +508,7 @@ Partial Public Class FPDCLASSjcsv
                     strDATA += "," & dbReader("tb1_J264106")
                     strDATA += "," & dbReader("tb1_J264506")
 
-                    strDATA += "," & If(dbReader("tb1_J204007") <> "", """" & dbReader("tb1_J204007") & """", "")
+                    strDATA += "," & If(dbReader("tb1_J204007") <> "", """" & Replace(dbReader("tb1_J204007"), """", """""") & """", "")
                     strDATA += "," & ((Fix(Decimal.Parse(dbReader("tb1_J204407")) * 10000)) / 10000).ToString("0.0000")
                     strDATA += "," & dbReader("tb1_J204107")
                     strDATA += "," & dbReader("tb1_J204507")
@@ -538,7 +538,7 @@ Partial Public Class FPDCLASSjcsv
                     strDATA += "," & dbReader("tb2_J3331")
                     strDATA += "," & dbReader("tb2_J3631")
 
-                    strDATA += "," & If(dbReader("tb2_J304001") <> "", """" & dbReader("tb2_J304001") & """", "")
+                    strDATA += "," & If(dbReader("tb2_J304001") <> "", """" & Replace(dbReader("tb2_J304001"), """", """""") & """", "")
                     strDATA += "," & ((Fix(Decimal.Parse(dbReader("tb2_J304401")) * 10000)) / 10000).ToString("0.0000")
                     strDATA += "," & dbReader("tb2_J304101")
                     strDATA += "," & dbReader("tb2_J304501")
@@ -547,7 +547,7 @@ Partial Public Class FPDCLASSjcsv
                     strDATA += "," & dbReader("tb2_J364101")
                     strDATA += "," & dbReader("tb2_J364501")
 
-                    strDATA += "," & If(dbReader("tb2_J304002") <> "", """" & dbReader("tb2_J304002") & """", "")
+                    strDATA += "," & If(dbReader("tb2_J304002") <> "", """" & Replace(dbReader("tb2_J304002"), """", """""") & """", "")
                     strDATA += "," & ((Fix(Decimal.Parse(dbReader("tb2_J304402")) * 10000)) / 10000).ToString("0.0000")
                     strDATA += "," & dbReader("tb2_J304102")
                     strDATA += "," & dbReader("tb2_J304502")
@@ -556,7 +556,7 @@ Partial Public Class FPDCLASSjcsv
                     strDATA += "," & dbReader("tb2_J364102")
                     strDATA += "," & dbReader("tb2_J364502")
 
-                    strDATA += "," & If(dbReader("tb2_J304003") <> "", """" & dbReader("tb2_J304003") & """", "")
+                    strDATA += "," & If(dbReader("tb2_J304003") <> "", """" & Replace(dbReader("tb2_J304003"), """", """""") & """", "")
                     strDATA += "," & ((Fix(Decimal.Parse(dbReader("tb2_J304403")) * 10000)) / 10000).ToString("0.0000")
                     strDATA += "," & dbReader("tb2_J304103")
                     strDATA += "," & dbReader("tb2_J304503")
@@ -565,7 +565,7 @@ Partial Public Class FPDCLASSjcsv
                     strDATA += "," & dbReader("tb2_J364103")
                     strDATA += "," & dbReader("tb2_J364503")
 
-                    strDATA += "," & If(dbReader("tb2_J304004") <> "", """" & dbReader("tb2_J304004") & """", "")
+                    strDATA += "," & If(dbReader("tb2_J304004") <> "", """" & Replace(dbReader("tb2_J304004"), """", """""") & """", "")
                     strDATA += "," & ((Fix(Decimal.Parse(dbReader("tb2_J304404")) * 10000)) / 10000).ToString("0.0000")
                     strDATA += "," & dbReader("tb2_J304104")
                     strDATA += "," & dbReader("tb2_J304504")
@@ -574,7 +574,7 @@ Partial Public Class FPDCLASSjcsv
                     strDATA += "," & dbReader("tb2_J364104")
                     strDATA += "," & dbReader("tb2_J364504")
 
-                    strDATA += "," & If(dbReader("tb2_J304005") <> "", """" & dbReader("tb2_J304005") & """", "")
+                    strDATA += "," & If(dbReader("tb2_J304005") <> "", """" & Replace(dbReader("tb2_J304005"), """", """""") & """", "")
                     strDATA += "," & ((Fix(Decimal.Parse(dbReader("tb2_J304405")) * 10000)) / 10000).ToString("0.0000")
                     strDATA += "," & dbReader("tb2_J304105")
                     strDATA += "," & dbReader("tb2_J304505")
@@ -583,7 +583,7 @@ Partial Public Class FPDCLASSjcsv
                     strDATA += "," & dbReader("tb2_J364105")
                     strDATA += "," & dbReader("tb2_J364505")
 
-                    strDATA += "," & If(dbReader("tb2_J304006") <> "", """" & dbReader("tb2_J304006") & """", "")
+                    strDATA += "," & If(dbReader("tb2_J304006") <> "", """" & Replace(dbReader("tb2_J304006"), """", """""") & """", "")
                     strDATA += "," & ((Fix(Decimal.Parse(dbReader("tb2_J304406")) * 10000)) / 10000).ToString("0.0000")
                     strDATA += "," & dbReader("tb2_J304106")
                     strDATA += "," & dbReader("tb2_J304506")
@@ -592,7 +592,7 @@ Partial Public Class FPDCLASSjcsv
                     strDATA += "," & dbReader("tb2_J364106")
                     strDATA += "," & dbReader("tb2_J364506")
 
-                    strDATA += "," & If(dbReader("tb2_J304007") <> "", """" & dbReader("tb2_J304007") & """", "")
+                    strDATA += "," & If(dbReader("tb2_J304007") <> "", """" & Replace(dbReader("tb2_J304007"), """", """""") & """", "")
                     strDATA += "," & ((Fix(Decimal.Parse(dbReader("tb2_J304407")) * 10000)) / 10000).ToString("0.0000")
                     strDATA += "," & dbReader("tb2_J304107")
                     strDATA += "," & dbReader("tb2_J304507")

@@ -431,7 +431,7 @@ Partial Public Class FPDCLASSjcsv
 
                     ' The name is looked up in 保険者マスタ by TCD and HCD. It is quoted only when the
                     ' lookup is non-empty, so a missing name leaves an empty, unquoted field.
-                    strXLINE &= "," & If(Refer("保険者マスタ", "HNM", "TCD=" & myReader("tb1_TCD") & " AND " & "HCD" & "=" & myReader("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & myReader("tb1_TCD") & " AND " & "HCD" & "=" & myReader("tb1_HCD")) & """", "")
+                    strXLINE &= "," & If(Refer("保険者マスタ", "HNM", "TCD=" & myReader("tb1_TCD") & " AND " & "HCD" & "=" & myReader("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & myReader("tb1_TCD") & " AND " & "HCD" & "=" & myReader("tb1_HCD")), """", """""") & """", "")
                     strXLINE &= "," & myReader("tb1_J2021")
                     strXLINE &= "," & myReader("tb1_J2321")
                     strXLINE &= "," & myReader("tb1_J2621")
@@ -442,7 +442,7 @@ Partial Public Class FPDCLASSjcsv
                     ' The first field of each group is text: it is quoted when non-empty and
                     ' otherwise left as an empty, unquoted field. The other fields of the group
                     ' are written as read, without quotes.
-                    strXLINE &= "," & If(myReader("tb1_J204001") <> "", """" & myReader("tb1_J204001") & """", "")
+                    strXLINE &= "," & If(myReader("tb1_J204001") <> "", """" & Replace(myReader("tb1_J204001"), """", """""") & """", "")
                     ' Truncates toward zero at four decimals rather than rounding, then pads to
                     ' four places: 0.12349 becomes "0.1234" (rounding would give 0.1235) and 2
                     ' becomes "2.0000". Decimal.Parse reads with the current culture and throws on
@@ -455,7 +455,7 @@ Partial Public Class FPDCLASSjcsv
                     strXLINE &= "," & myReader("tb1_J264101")
                     strXLINE &= "," & myReader("tb1_J264501")
 
-                    strXLINE &= "," & If(myReader("tb1_J204002") <> "", """" & myReader("tb1_J204002") & """", "")
+                    strXLINE &= "," & If(myReader("tb1_J204002") <> "", """" & Replace(myReader("tb1_J204002"), """", """""") & """", "")
                     strXLINE &= "," & (Fix(Decimal.Parse(myReader("tb1_J204402")) * 10000) / 10000).ToString("0.0000")
                     strXLINE &= "," & myReader("tb1_J204102")
                     strXLINE &= "," & myReader("tb1_J204502")
@@ -464,7 +464,7 @@ Partial Public Class FPDCLASSjcsv
                     strXLINE &= "," & myReader("tb1_J264102")
                     strXLINE &= "," & myReader("tb1_J264502")
 
-                    strXLINE &= "," & If(myReader("tb1_J204003") <> "", """" & myReader("tb1_J204003") & """", "")
+                    strXLINE &= "," & If(myReader("tb1_J204003") <> "", """" & Replace(myReader("tb1_J204003"), """", """""") & """", "")
                     strXLINE &= "," & (Fix(Decimal.Parse(myReader("tb1_J204403")) * 10000) / 10000).ToString("0.0000")
                     strXLINE &= "," & myReader("tb1_J204103")
                     strXLINE &= "," & myReader("tb1_J204503")
@@ -473,7 +473,7 @@ Partial Public Class FPDCLASSjcsv
                     strXLINE &= "," & myReader("tb1_J264103")
                     strXLINE &= "," & myReader("tb1_J264503")
 
-                    strXLINE &= "," & If(myReader("tb1_J204004") <> "", """" & myReader("tb1_J204004") & """", "")
+                    strXLINE &= "," & If(myReader("tb1_J204004") <> "", """" & Replace(myReader("tb1_J204004"), """", """""") & """", "")
                     strXLINE &= "," & (Fix(Decimal.Parse(myReader("tb1_J204404")) * 10000) / 10000).ToString("0.0000")
                     strXLINE &= "," & myReader("tb1_J204104")
                     strXLINE &= "," & myReader("tb1_J204504")
@@ -482,7 +482,7 @@ Partial Public Class FPDCLASSjcsv
                     strXLINE &= "," & myReader("tb1_J264104")
                     strXLINE &= "," & myReader("tb1_J264504")
 
-                    strXLINE &= "," & If(myReader("tb1_J204005") <> "", """" & myReader("tb1_J204005") & """", "")
+                    strXLINE &= "," & If(myReader("tb1_J204005") <> "", """" & Replace(myReader("tb1_J204005"), """", """""") & """", "")
                     strXLINE &= "," & (Fix(Decimal.Parse(myReader("tb1_J204405")) * 10000) / 10000).ToString("0.0000")
                     strXLINE &= "," & myReader("tb1_J204105")
                     strXLINE &= "," & myReader("tb1_J204505")
@@ -491,7 +491,7 @@ Partial Public Class FPDCLASSjcsv
                     strXLINE &= "," & myReader("tb1_J264105")
                     strXLINE &= "," & myReader("tb1_J264505")
 
-                    strXLINE &= "," & If(myReader("tb1_J204006") <> "", """" & myReader("tb1_J204006") & """", "")
+                    strXLINE &= "," & If(myReader("tb1_J204006") <> "", """" & Replace(myReader("tb1_J204006"), """", """""") & """", "")
                     strXLINE &= "," & (Fix(Decimal.Parse(myReader("tb1_J204406")) * 10000) / 10000).ToString("0.0000")
                     strXLINE &= "," & myReader("tb1_J204106")
                     strXLINE &= "," & myReader("tb1_J204506")
@@ -500,7 +500,7 @@ Partial Public Class FPDCLASSjcsv
                     strXLINE &= "," & myReader("tb1_J264106")
                     strXLINE &= "," & myReader("tb1_J264506")
 
-                    strXLINE &= "," & If(myReader("tb1_J204007") <> "", """" & myReader("tb1_J204007") & """", "")
+                    strXLINE &= "," & If(myReader("tb1_J204007") <> "", """" & Replace(myReader("tb1_J204007"), """", """""") & """", "")
                     strXLINE &= "," & (Fix(Decimal.Parse(myReader("tb1_J204407")) * 10000) / 10000).ToString("0.0000")
                     strXLINE &= "," & myReader("tb1_J204107")
                     strXLINE &= "," & myReader("tb1_J204507")
@@ -533,7 +533,7 @@ Partial Public Class FPDCLASSjcsv
 
                     ' Same eight-field layout as the tb1 groups, written under the labels J3040 …
                     ' J3645 for 01 through J3100 … J3705 for 07.
-                    strXLINE &= "," & If(myReader("tb2_J304001") <> "", """" & myReader("tb2_J304001") & """", "")
+                    strXLINE &= "," & If(myReader("tb2_J304001") <> "", """" & Replace(myReader("tb2_J304001"), """", """""") & """", "")
                     strXLINE &= "," & (Fix(Decimal.Parse(myReader("tb2_J304401")) * 10000) / 10000).ToString("0.0000")
                     strXLINE &= "," & myReader("tb2_J304101")
                     strXLINE &= "," & myReader("tb2_J304501")
@@ -542,7 +542,7 @@ Partial Public Class FPDCLASSjcsv
                     strXLINE &= "," & myReader("tb2_J364101")
                     strXLINE &= "," & myReader("tb2_J364501")
 
-                    strXLINE &= "," & If(myReader("tb2_J304002") <> "", """" & myReader("tb2_J304002") & """", "")
+                    strXLINE &= "," & If(myReader("tb2_J304002") <> "", """" & Replace(myReader("tb2_J304002"), """", """""") & """", "")
                     strXLINE &= "," & (Fix(Decimal.Parse(myReader("tb2_J304402")) * 10000) / 10000).ToString("0.0000")
                     strXLINE &= "," & myReader("tb2_J304102")
                     strXLINE &= "," & myReader("tb2_J304502")
@@ -551,7 +551,7 @@ Partial Public Class FPDCLASSjcsv
                     strXLINE &= "," & myReader("tb2_J364102")
                     strXLINE &= "," & myReader("tb2_J364502")
 
-                    strXLINE &= "," & If(myReader("tb2_J304003") <> "", """" & myReader("tb2_J304003") & """", "")
+                    strXLINE &= "," & If(myReader("tb2_J304003") <> "", """" & Replace(myReader("tb2_J304003"), """", """""") & """", "")
                     strXLINE &= "," & (Fix(Decimal.Parse(myReader("tb2_J304403")) * 10000) / 10000).ToString("0.0000")
                     strXLINE &= "," & myReader("tb2_J304103")
                     strXLINE &= "," & myReader("tb2_J304503")
@@ -560,7 +560,7 @@ Partial Public Class FPDCLASSjcsv
                     strXLINE &= "," & myReader("tb2_J364103")
                     strXLINE &= "," & myReader("tb2_J364503")
 
-                    strXLINE &= "," & If(myReader("tb2_J304004") <> "", """" & myReader("tb2_J304004") & """", "")
+                    strXLINE &= "," & If(myReader("tb2_J304004") <> "", """" & Replace(myReader("tb2_J304004"), """", """""") & """", "")
                     strXLINE &= "," & (Fix(Decimal.Parse(myReader("tb2_J304404")) * 10000) / 10000).ToString("0.0000")
                     strXLINE &= "," & myReader("tb2_J304104")
                     strXLINE &= "," & myReader("tb2_J304504")
@@ -569,7 +569,7 @@ Partial Public Class FPDCLASSjcsv
                     strXLINE &= "," & myReader("tb2_J364104")
                     strXLINE &= "," & myReader("tb2_J364504")
 
-                    strXLINE &= "," & If(myReader("tb2_J304005") <> "", """" & myReader("tb2_J304005") & """", "")
+                    strXLINE &= "," & If(myReader("tb2_J304005") <> "", """" & Replace(myReader("tb2_J304005"), """", """""") & """", "")
                     strXLINE &= "," & (Fix(Decimal.Parse(myReader("tb2_J304405")) * 10000) / 10000).ToString("0.0000")
                     strXLINE &= "," & myReader("tb2_J304105")
                     strXLINE &= "," & myReader("tb2_J304505")
@@ -578,7 +578,7 @@ Partial Public Class FPDCLASSjcsv
                     strXLINE &= "," & myReader("tb2_J364105")
                     strXLINE &= "," & myReader("tb2_J364505")
 
-                    strXLINE &= "," & If(myReader("tb2_J304006") <> "", """" & myReader("tb2_J304006") & """", "")
+                    strXLINE &= "," & If(myReader("tb2_J304006") <> "", """" & Replace(myReader("tb2_J304006"), """", """""") & """", "")
                     strXLINE &= "," & (Fix(Decimal.Parse(myReader("tb2_J304406")) * 10000) / 10000).ToString("0.0000")
                     strXLINE &= "," & myReader("tb2_J304106")
                     strXLINE &= "," & myReader("tb2_J304506")
@@ -587,7 +587,7 @@ Partial Public Class FPDCLASSjcsv
                     strXLINE &= "," & myReader("tb2_J364106")
                     strXLINE &= "," & myReader("tb2_J364506")
 
-                    strXLINE &= "," & If(myReader("tb2_J304007") <> "", """" & myReader("tb2_J304007") & """", "")
+                    strXLINE &= "," & If(myReader("tb2_J304007") <> "", """" & Replace(myReader("tb2_J304007"), """", """""") & """", "")
                     strXLINE &= "," & (Fix(Decimal.Parse(myReader("tb2_J304407")) * 10000) / 10000).ToString("0.0000")
                     strXLINE &= "," & myReader("tb2_J304107")
                     strXLINE &= "," & myReader("tb2_J304507")

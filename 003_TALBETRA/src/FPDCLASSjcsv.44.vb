@@ -243,13 +243,13 @@ Partial Public Class FPDCLASSjcsv
                         ''保険者番号
                         pSTR = pSTR & "," & Val(odr("tb1_HCD")).ToString("000")
                         ''保険者名
-                        pSTR = pSTR & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & odr("tb1_TCD") & " AND " & "HCD" & "=" & odr("tb1_HCD")) <> "", Chr(34) & Refer("保険者マスタ", "HNM", "TCD=" & odr("tb1_TCD") & " AND " & "HCD" & "=" & odr("tb1_HCD")) & Chr(34), "")
+                        pSTR = pSTR & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & odr("tb1_TCD") & " AND " & "HCD" & "=" & odr("tb1_HCD")) <> "", Chr(34) & Replace(Refer("保険者マスタ", "HNM", "TCD=" & odr("tb1_TCD") & " AND " & "HCD" & "=" & odr("tb1_HCD")), Chr(34), Chr(34) & Chr(34)) & Chr(34), "")
 
                     pSTR = pSTR & "," & odr("tb1_J2021")                        '様式種別	
                     pSTR = pSTR & "," & odr("tb1_J2031")                       '作成日	
                     ' Only the 事業所受診者数 fields are quoted, and only when not empty. An empty value
                     ' becomes an empty, unquoted field.
-                    pSTR = pSTR & "," & If(odr("tb1_J204001") <> "", Chr(34) & odr("tb1_J204001") & Chr(34), "")   '	第1種	 事業所受診者数	
+                    pSTR = pSTR & "," & If(odr("tb1_J204001") <> "", Chr(34) & Replace(odr("tb1_J204001"), Chr(34), Chr(34) & Chr(34)) & Chr(34), "")   '	第1種	 事業所受診者数	
                     pSTR = pSTR & "," & odr("tb1_J204101")                       '	第1種	 内､被扶養者数	
                     ' The rate is truncated toward zero, not rounded, to four places, then padded:
                     ' 0.123456 * 10000 = 1234.56, Fix gives 1234, and the result prints as
@@ -257,27 +257,27 @@ Partial Public Class FPDCLASSjcsv
                     ' Decimal.Parse throw, which ends the export through the Catch below.
                     pSTR = pSTR & "," & (Fix(Decimal.Parse(CStr(odr("tb1_J204401"))) * 10000) / 10000).ToString("0.0000")
                     pSTR = pSTR & "," & odr("tb1_J204501")                       '	第1種	 内､受診率	
-                    pSTR = pSTR & "," & If(odr("tb1_J204002") <> "", Chr(34) & odr("tb1_J204002") & Chr(34), "")  '	第2種	 事業所受診者数	
+                    pSTR = pSTR & "," & If(odr("tb1_J204002") <> "", Chr(34) & Replace(odr("tb1_J204002"), Chr(34), Chr(34) & Chr(34)) & Chr(34), "")  '	第2種	 事業所受診者数	
                     pSTR = pSTR & "," & odr("tb1_J204102")                       '	第2種	 内､被扶養者数	
                     pSTR = pSTR & "," & (Fix(Decimal.Parse(CStr(odr("tb1_J204402"))) * 10000) / 10000).ToString("0.0000")
                     pSTR = pSTR & "," & odr("tb1_J204502")                       '	第2種	 内､受診率	
-                    pSTR = pSTR & "," & If(odr("tb1_J204003") <> "", Chr(34) & odr("tb1_J204003") & Chr(34), "")  '	第3種	 事業所受診者数	
+                    pSTR = pSTR & "," & If(odr("tb1_J204003") <> "", Chr(34) & Replace(odr("tb1_J204003"), Chr(34), Chr(34) & Chr(34)) & Chr(34), "")  '	第3種	 事業所受診者数	
                     pSTR = pSTR & "," & odr("tb1_J204103")                       '	第3種	 内､被扶養者数	
                     pSTR = pSTR & "," & (Fix(Decimal.Parse(CStr(odr("tb1_J204403"))) * 10000) / 10000).ToString("0.0000")
                     pSTR = pSTR & "," & odr("tb1_J204503")                       '	第3種	 内､受診率	
-                    pSTR = pSTR & "," & If(odr("tb1_J204004") <> "", Chr(34) & odr("tb1_J204004") & Chr(34), "")  '	第4種	 事業所受診者数	
+                    pSTR = pSTR & "," & If(odr("tb1_J204004") <> "", Chr(34) & Replace(odr("tb1_J204004"), Chr(34), Chr(34) & Chr(34)) & Chr(34), "")  '	第4種	 事業所受診者数	
                     pSTR = pSTR & "," & odr("tb1_J204104")                       '	第4種	 内､被扶養者数	
                     pSTR = pSTR & "," & (Fix(Decimal.Parse(CStr(odr("tb1_J204404"))) * 10000) / 10000).ToString("0.0000")
                     pSTR = pSTR & "," & odr("tb1_J204504")                       '	第4種	 内､受診率	
-                    pSTR = pSTR & "," & If(odr("tb1_J204005") <> "", Chr(34) & odr("tb1_J204005") & Chr(34), "")  '	第5種	 事業所受診者数	
+                    pSTR = pSTR & "," & If(odr("tb1_J204005") <> "", Chr(34) & Replace(odr("tb1_J204005"), Chr(34), Chr(34) & Chr(34)) & Chr(34), "")  '	第5種	 事業所受診者数	
                     pSTR = pSTR & "," & odr("tb1_J204105")                       '	第5種	 内､被扶養者数	
                     pSTR = pSTR & "," & (Fix(Decimal.Parse(CStr(odr("tb1_J204405"))) * 10000) / 10000).ToString("0.0000")
                     pSTR = pSTR & "," & odr("tb1_J204505")                       '	第5種	 内､受診率	
-                    pSTR = pSTR & "," & If(odr("tb1_J204006") <> "", Chr(34) & odr("tb1_J204006") & Chr(34), "")  '	第6種	 事業所受診者数	
+                    pSTR = pSTR & "," & If(odr("tb1_J204006") <> "", Chr(34) & Replace(odr("tb1_J204006"), Chr(34), Chr(34) & Chr(34)) & Chr(34), "")  '	第6種	 事業所受診者数	
                     pSTR = pSTR & "," & odr("tb1_J204106")                       '	第6種	 内､被扶養者数	
                     pSTR = pSTR & "," & (Fix(Decimal.Parse(CStr(odr("tb1_J204406"))) * 10000) / 10000).ToString("0.0000")
                     pSTR = pSTR & "," & odr("tb1_J204506")                       '	第6種	 内､受診率	
-                    pSTR = pSTR & "," & If(odr("tb1_J204007") <> "", Chr(34) & odr("tb1_J204007") & Chr(34), "")  '	第7種	 事業所受診者数	
+                    pSTR = pSTR & "," & If(odr("tb1_J204007") <> "", Chr(34) & Replace(odr("tb1_J204007"), Chr(34), Chr(34) & Chr(34)) & Chr(34), "")  '	第7種	 事業所受診者数	
                     pSTR = pSTR & "," & odr("tb1_J204107")                       '	第7種	 内､被扶養者数	
                     pSTR = pSTR & "," & (Fix(Decimal.Parse(CStr(odr("tb1_J204407"))) * 10000) / 10000).ToString("0.0000")
                     pSTR = pSTR & "," & odr("tb1_J204507")                       '	第7種	 内､受診率	
@@ -289,31 +289,31 @@ Partial Public Class FPDCLASSjcsv
 
                         pSTR = pSTR & "," & odr("tb2_J3021")                        '様式種別	
                         pSTR = pSTR & "," & odr("tb2_J3031")                       '作成日	
-                    pSTR = pSTR & "," & If(odr("tb2_J304001") <> "", Chr(34) & odr("tb2_J304001") & Chr(34), "")   '	第1種	 事業所受診者数	
+                    pSTR = pSTR & "," & If(odr("tb2_J304001") <> "", Chr(34) & Replace(odr("tb2_J304001"), Chr(34), Chr(34) & Chr(34)) & Chr(34), "")   '	第1種	 事業所受診者数	
                     pSTR = pSTR & "," & odr("tb2_J304101")                       '	第1種	 内､被扶養者数	
                     pSTR = pSTR & "," & (Fix(Decimal.Parse(CStr(odr("tb2_J304401"))) * 10000) / 10000).ToString("0.0000")
                     pSTR = pSTR & "," & odr("tb2_J304501")                       '	第1種	 内､受診率	
-                    pSTR = pSTR & "," & If(odr("tb2_J304002") <> "", Chr(34) & odr("tb2_J304002") & Chr(34), "")  '	第2種	 事業所受診者数	
+                    pSTR = pSTR & "," & If(odr("tb2_J304002") <> "", Chr(34) & Replace(odr("tb2_J304002"), Chr(34), Chr(34) & Chr(34)) & Chr(34), "")  '	第2種	 事業所受診者数	
                     pSTR = pSTR & "," & odr("tb2_J304102")                       '	第2種	 内､被扶養者数	
                     pSTR = pSTR & "," & (Fix(Decimal.Parse(CStr(odr("tb2_J304402"))) * 10000) / 10000).ToString("0.0000")
                     pSTR = pSTR & "," & odr("tb2_J304502")                       '	第2種	 内､受診率	
-                    pSTR = pSTR & "," & If(odr("tb2_J304003") <> "", Chr(34) & odr("tb2_J304003") & Chr(34), "")  '	第3種	 事業所受診者数	
+                    pSTR = pSTR & "," & If(odr("tb2_J304003") <> "", Chr(34) & Replace(odr("tb2_J304003"), Chr(34), Chr(34) & Chr(34)) & Chr(34), "")  '	第3種	 事業所受診者数	
                     pSTR = pSTR & "," & odr("tb2_J304103")                       '	第3種	 内､被扶養者数	
                     pSTR = pSTR & "," & (Fix(Decimal.Parse(CStr(odr("tb2_J304403"))) * 10000) / 10000).ToString("0.0000")
                     pSTR = pSTR & "," & odr("tb2_J304503")                       '	第3種	 内､受診率	
-                    pSTR = pSTR & "," & If(odr("tb2_J304004") <> "", Chr(34) & odr("tb2_J304004") & Chr(34), "")  '	第4種	 事業所受診者数	
+                    pSTR = pSTR & "," & If(odr("tb2_J304004") <> "", Chr(34) & Replace(odr("tb2_J304004"), Chr(34), Chr(34) & Chr(34)) & Chr(34), "")  '	第4種	 事業所受診者数	
                     pSTR = pSTR & "," & odr("tb2_J304104")                       '	第4種	 内､被扶養者数	
                     pSTR = pSTR & "," & (Fix(Decimal.Parse(CStr(odr("tb2_J304404"))) * 10000) / 10000).ToString("0.0000")
                     pSTR = pSTR & "," & odr("tb2_J304504")                       '	第4種	 内､受診率	
-                    pSTR = pSTR & "," & If(odr("tb2_J304005") <> "", Chr(34) & odr("tb2_J304005") & Chr(34), "")  '	第5種	 事業所受診者数	
+                    pSTR = pSTR & "," & If(odr("tb2_J304005") <> "", Chr(34) & Replace(odr("tb2_J304005"), Chr(34), Chr(34) & Chr(34)) & Chr(34), "")  '	第5種	 事業所受診者数	
                     pSTR = pSTR & "," & odr("tb2_J304105")                       '	第5種	 内､被扶養者数	
                     pSTR = pSTR & "," & (Fix(Decimal.Parse(CStr(odr("tb2_J304405"))) * 10000) / 10000).ToString("0.0000")
                     pSTR = pSTR & "," & odr("tb2_J304505")                       '	第5種	 内､受診率	
-                    pSTR = pSTR & "," & If(odr("tb2_J304006") <> "", Chr(34) & odr("tb2_J304006") & Chr(34), "")  '	第6種	 事業所受診者数	
+                    pSTR = pSTR & "," & If(odr("tb2_J304006") <> "", Chr(34) & Replace(odr("tb2_J304006"), Chr(34), Chr(34) & Chr(34)) & Chr(34), "")  '	第6種	 事業所受診者数	
                     pSTR = pSTR & "," & odr("tb2_J304106")                       '	第6種	 内､被扶養者数	
                     pSTR = pSTR & "," & (Fix(Decimal.Parse(CStr(odr("tb2_J304406"))) * 10000) / 10000).ToString("0.0000")
                     pSTR = pSTR & "," & odr("tb2_J304506")                       '	第6種	 内､受診率	
-                    pSTR = pSTR & "," & If(odr("tb2_J304007") <> "", Chr(34) & odr("tb2_J304007") & Chr(34), "")  '	第7種	 事業所受診者数	
+                    pSTR = pSTR & "," & If(odr("tb2_J304007") <> "", Chr(34) & Replace(odr("tb2_J304007"), Chr(34), Chr(34) & Chr(34)) & Chr(34), "")  '	第7種	 事業所受診者数	
                     pSTR = pSTR & "," & odr("tb2_J304107")                       '	第7種	 内､被扶養者数	
                     pSTR = pSTR & "," & (Fix(Decimal.Parse(CStr(odr("tb2_J304407"))) * 10000) / 10000).ToString("0.0000")
                     pSTR = pSTR & "," & odr("tb2_J304507")                       '	第7種	 内､受診率	

@@ -409,13 +409,13 @@ Partial Public Class FPDCLASSjcsv
                     ' The insurer name is looked up in 保険者マスタ by TCD and HCD and is quoted only
                     ' when it is non-empty. An empty result leaves a bare empty field. The lookup
                     ' is made twice per row, once for the test and once for the value.
-                    strRec &= "," & If(Refer("保険者マスタ", "HNM", "TCD=" & readr("tb1_TCD") & " AND " & "HCD" & "=" & readr("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & readr("tb1_TCD") & " AND " & "HCD" & "=" & readr("tb1_HCD")) & """", "")
+                    strRec &= "," & If(Refer("保険者マスタ", "HNM", "TCD=" & readr("tb1_TCD") & " AND " & "HCD" & "=" & readr("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & readr("tb1_TCD") & " AND " & "HCD" & "=" & readr("tb1_HCD")), """", """""") & """", "")
                     strRec &= "," & readr("tb1_J1021")
                     strRec &= "," & readr("tb1_J1031")
                     ' Text columns (04000n) are wrapped in double quotes only when non-empty. An
                     ' empty value is written as nothing between the commas rather than as a pair
                     ' of quotes.
-                    strRec &= "," & If(readr("tb1_J104001") <> "", """" & readr("tb1_J104001") & """", "")            '1
+                    strRec &= "," & If(readr("tb1_J104001") <> "", """" & Replace(readr("tb1_J104001"), """", """""") & """", "")            '1
                     ' Count columns and 045 columns are written unquoted, exactly as the reader
                     ' returns them, with no number formatting.
                     strRec &= "," & readr("tb1_J104101")                                            '1
@@ -426,35 +426,35 @@ Partial Public Class FPDCLASSjcsv
                     ' Catch below. Every 044 column in the four sections follows this rule.
                     strRec &= "," & (Fix(Decimal.Parse(readr("tb1_J104401")) * 10000) / 10000).ToString("0.0000")    '1
                     strRec &= "," & readr("tb1_J104501")                                            '1
-                    strRec &= "," & If(readr("tb1_J104002") <> "", """" & readr("tb1_J104002") & """", "")            '2
+                    strRec &= "," & If(readr("tb1_J104002") <> "", """" & Replace(readr("tb1_J104002"), """", """""") & """", "")            '2
                     strRec &= "," & readr("tb1_J104102")                                            '2
                     strRec &= "," & (Fix(Decimal.Parse(readr("tb1_J104402")) * 10000) / 10000).ToString("0.0000")    '2
                     strRec &= "," & readr("tb1_J104502")                                            '2
-                    strRec &= "," & If(readr("tb1_J104003") <> "", """" & readr("tb1_J104003") & """", "")            '3
+                    strRec &= "," & If(readr("tb1_J104003") <> "", """" & Replace(readr("tb1_J104003"), """", """""") & """", "")            '3
                     strRec &= "," & readr("tb1_J104103")                                            '3
                     strRec &= "," & (Fix(Decimal.Parse(readr("tb1_J104403")) * 10000) / 10000).ToString("0.0000")    '3
                     strRec &= "," & readr("tb1_J104503")                                            '3
-                    strRec &= "," & If(readr("tb1_J104004") <> "", """" & readr("tb1_J104004") & """", "")            '4
+                    strRec &= "," & If(readr("tb1_J104004") <> "", """" & Replace(readr("tb1_J104004"), """", """""") & """", "")            '4
                     strRec &= "," & readr("tb1_J104104")                                            '4
                     strRec &= "," & (Fix(Decimal.Parse(readr("tb1_J104404")) * 10000) / 10000).ToString("0.0000")    '4
                     strRec &= "," & readr("tb1_J104504")                                            '4
-                    strRec &= "," & If(readr("tb1_J104005") <> "", """" & readr("tb1_J104005") & """", "")            '5
+                    strRec &= "," & If(readr("tb1_J104005") <> "", """" & Replace(readr("tb1_J104005"), """", """""") & """", "")            '5
                     strRec &= "," & readr("tb1_J104105")                                            '5
                     strRec &= "," & (Fix(Decimal.Parse(readr("tb1_J104405")) * 10000) / 10000).ToString("0.0000")    '5
                     strRec &= "," & readr("tb1_J104505")                                            '5
-                    strRec &= "," & If(readr("tb1_J104006") <> "", """" & readr("tb1_J104006") & """", "")            '6
+                    strRec &= "," & If(readr("tb1_J104006") <> "", """" & Replace(readr("tb1_J104006"), """", """""") & """", "")            '6
                     strRec &= "," & readr("tb1_J104106")                                            '6
                     strRec &= "," & (Fix(Decimal.Parse(readr("tb1_J104406")) * 10000) / 10000).ToString("0.0000")    '6
                     strRec &= "," & readr("tb1_J104506")                                            '6
-                    strRec &= "," & If(readr("tb1_J104007") <> "", """" & readr("tb1_J104007") & """", "")            '7
+                    strRec &= "," & If(readr("tb1_J104007") <> "", """" & Replace(readr("tb1_J104007"), """", """""") & """", "")            '7
                     strRec &= "," & readr("tb1_J104107")                                            '7
                     strRec &= "," & (Fix(Decimal.Parse(readr("tb1_J104407")) * 10000) / 10000).ToString("0.0000")    '7
                     strRec &= "," & readr("tb1_J104507")                                            '7
-                    strRec &= "," & If(readr("tb1_J104008") <> "", """" & readr("tb1_J104008") & """", "")            '8
+                    strRec &= "," & If(readr("tb1_J104008") <> "", """" & Replace(readr("tb1_J104008"), """", """""") & """", "")            '8
                     strRec &= "," & readr("tb1_J104108")                                            '8
                     strRec &= "," & (Fix(Decimal.Parse(readr("tb1_J104408")) * 10000) / 10000).ToString("0.0000")    '8
                     strRec &= "," & readr("tb1_J104508")                                            '8
-                    strRec &= "," & If(readr("tb1_J104009") <> "", """" & readr("tb1_J104009") & """", "")            '9
+                    strRec &= "," & If(readr("tb1_J104009") <> "", """" & Replace(readr("tb1_J104009"), """", """""") & """", "")            '9
                     strRec &= "," & readr("tb1_J104109")                                            '9
                     strRec &= "," & (Fix(Decimal.Parse(readr("tb1_J104409")) * 10000) / 10000).ToString("0.0000")    '9
                     strRec &= "," & readr("tb1_J104509")                                            '9
@@ -464,39 +464,39 @@ Partial Public Class FPDCLASSjcsv
                     strRec &= "," & readr("tb1_J1215")
                     strRec &= "," & readr("tb1_J2021")
                     strRec &= "," & readr("tb1_J2031")
-                    strRec &= "," & If(readr("tb1_J204001") <> "", """" & readr("tb1_J204001") & """", "")            '1
+                    strRec &= "," & If(readr("tb1_J204001") <> "", """" & Replace(readr("tb1_J204001"), """", """""") & """", "")            '1
                     strRec &= "," & readr("tb1_J204101")                                            '1
                     strRec &= "," & (Fix(Decimal.Parse(readr("tb1_J204401")) * 10000) / 10000).ToString("0.0000")    '1
                     strRec &= "," & readr("tb1_J204501")                                            '1
-                    strRec &= "," & If(readr("tb1_J204002") <> "", """" & readr("tb1_J204002") & """", "")            '2
+                    strRec &= "," & If(readr("tb1_J204002") <> "", """" & Replace(readr("tb1_J204002"), """", """""") & """", "")            '2
                     strRec &= "," & readr("tb1_J204102")                                            '2
                     strRec &= "," & (Fix(Decimal.Parse(readr("tb1_J204402")) * 10000) / 10000).ToString("0.0000")    '2
                     strRec &= "," & readr("tb1_J204502")                                            '2
-                    strRec &= "," & If(readr("tb1_J204003") <> "", """" & readr("tb1_J204003") & """", "")            '3
+                    strRec &= "," & If(readr("tb1_J204003") <> "", """" & Replace(readr("tb1_J204003"), """", """""") & """", "")            '3
                     strRec &= "," & readr("tb1_J204103")                                            '3
                     strRec &= "," & (Fix(Decimal.Parse(readr("tb1_J204403")) * 10000) / 10000).ToString("0.0000")    '3
                     strRec &= "," & readr("tb1_J204503")                                            '3
-                    strRec &= "," & If(readr("tb1_J204004") <> "", """" & readr("tb1_J204004") & """", "")            '4
+                    strRec &= "," & If(readr("tb1_J204004") <> "", """" & Replace(readr("tb1_J204004"), """", """""") & """", "")            '4
                     strRec &= "," & readr("tb1_J204104")                                            '4
                     strRec &= "," & (Fix(Decimal.Parse(readr("tb1_J204404")) * 10000) / 10000).ToString("0.0000")    '4
                     strRec &= "," & readr("tb1_J204504")                                            '4
-                    strRec &= "," & If(readr("tb1_J204005") <> "", """" & readr("tb1_J204005") & """", "")            '5
+                    strRec &= "," & If(readr("tb1_J204005") <> "", """" & Replace(readr("tb1_J204005"), """", """""") & """", "")            '5
                     strRec &= "," & readr("tb1_J204105")                                            '5
                     strRec &= "," & (Fix(Decimal.Parse(readr("tb1_J204405")) * 10000) / 10000).ToString("0.0000")    '5
                     strRec &= "," & readr("tb1_J204505")                                            '5
-                    strRec &= "," & If(readr("tb1_J204006") <> "", """" & readr("tb1_J204006") & """", "")            '6
+                    strRec &= "," & If(readr("tb1_J204006") <> "", """" & Replace(readr("tb1_J204006"), """", """""") & """", "")            '6
                     strRec &= "," & readr("tb1_J204106")                                            '6
                     strRec &= "," & (Fix(Decimal.Parse(readr("tb1_J204406")) * 10000) / 10000).ToString("0.0000")    '6
                     strRec &= "," & readr("tb1_J204506")                                            '6
-                    strRec &= "," & If(readr("tb1_J204007") <> "", """" & readr("tb1_J204007") & """", "")            '7
+                    strRec &= "," & If(readr("tb1_J204007") <> "", """" & Replace(readr("tb1_J204007"), """", """""") & """", "")            '7
                     strRec &= "," & readr("tb1_J204107")                                            '7
                     strRec &= "," & (Fix(Decimal.Parse(readr("tb1_J204407")) * 10000) / 10000).ToString("0.0000")    '7
                     strRec &= "," & readr("tb1_J204507")                                            '7
-                    strRec &= "," & If(readr("tb1_J204008") <> "", """" & readr("tb1_J204008") & """", "")            '8
+                    strRec &= "," & If(readr("tb1_J204008") <> "", """" & Replace(readr("tb1_J204008"), """", """""") & """", "")            '8
                     strRec &= "," & readr("tb1_J204108")                                            '8
                     strRec &= "," & (Fix(Decimal.Parse(readr("tb1_J204408")) * 10000) / 10000).ToString("0.0000")    '8
                     strRec &= "," & readr("tb1_J204508")                                            '8
-                    strRec &= "," & If(readr("tb1_J204009") <> "", """" & readr("tb1_J204009") & """", "")            '9
+                    strRec &= "," & If(readr("tb1_J204009") <> "", """" & Replace(readr("tb1_J204009"), """", """""") & """", "")            '9
                     strRec &= "," & readr("tb1_J204109")                                            '9
                     strRec &= "," & (Fix(Decimal.Parse(readr("tb1_J204409")) * 10000) / 10000).ToString("0.0000")    '9
                     strRec &= "," & readr("tb1_J204509")                                            '9
@@ -508,31 +508,31 @@ Partial Public Class FPDCLASSjcsv
                     strRec &= "," & readr("tb2_J3031")
                     ' Sections 3 and 4 from tb2 have seven groups each (01 to 07), while sections
                     ' 1 and 2 have nine. Their header labels stop at J3105 and J4105 to match.
-                    strRec &= "," & If(readr("tb2_J304001") <> "", """" & readr("tb2_J304001") & """", "")            '1
+                    strRec &= "," & If(readr("tb2_J304001") <> "", """" & Replace(readr("tb2_J304001"), """", """""") & """", "")            '1
                     strRec &= "," & readr("tb2_J304101")                                            '1
                     strRec &= "," & (Fix(Decimal.Parse(readr("tb2_J304401")) * 10000) / 10000).ToString("0.0000")    '1
                     strRec &= "," & readr("tb2_J304501")                                            '1
-                    strRec &= "," & If(readr("tb2_J304002") <> "", """" & readr("tb2_J304002") & """", "")            '2
+                    strRec &= "," & If(readr("tb2_J304002") <> "", """" & Replace(readr("tb2_J304002"), """", """""") & """", "")            '2
                     strRec &= "," & readr("tb2_J304102")                                            '2
                     strRec &= "," & (Fix(Decimal.Parse(readr("tb2_J304402")) * 10000) / 10000).ToString("0.0000")    '2
                     strRec &= "," & readr("tb2_J304502")                                            '2
-                    strRec &= "," & If(readr("tb2_J304003") <> "", """" & readr("tb2_J304003") & """", "")            '3
+                    strRec &= "," & If(readr("tb2_J304003") <> "", """" & Replace(readr("tb2_J304003"), """", """""") & """", "")            '3
                     strRec &= "," & readr("tb2_J304103")                                            '3
                     strRec &= "," & (Fix(Decimal.Parse(readr("tb2_J304403")) * 10000) / 10000).ToString("0.0000")    '3
                     strRec &= "," & readr("tb2_J304503")                                            '3
-                    strRec &= "," & If(readr("tb2_J304004") <> "", """" & readr("tb2_J304004") & """", "")            '4
+                    strRec &= "," & If(readr("tb2_J304004") <> "", """" & Replace(readr("tb2_J304004"), """", """""") & """", "")            '4
                     strRec &= "," & readr("tb2_J304104")                                            '4
                     strRec &= "," & (Fix(Decimal.Parse(readr("tb2_J304404")) * 10000) / 10000).ToString("0.0000")    '4
                     strRec &= "," & readr("tb2_J304504")                                            '4
-                    strRec &= "," & If(readr("tb2_J304005") <> "", """" & readr("tb2_J304005") & """", "")            '5
+                    strRec &= "," & If(readr("tb2_J304005") <> "", """" & Replace(readr("tb2_J304005"), """", """""") & """", "")            '5
                     strRec &= "," & readr("tb2_J304105")                                            '5
                     strRec &= "," & (Fix(Decimal.Parse(readr("tb2_J304405")) * 10000) / 10000).ToString("0.0000")    '5
                     strRec &= "," & readr("tb2_J304505")                                            '5
-                    strRec &= "," & If(readr("tb2_J304006") <> "", """" & readr("tb2_J304006") & """", "")            '6
+                    strRec &= "," & If(readr("tb2_J304006") <> "", """" & Replace(readr("tb2_J304006"), """", """""") & """", "")            '6
                     strRec &= "," & readr("tb2_J304106")                                            '6
                     strRec &= "," & (Fix(Decimal.Parse(readr("tb2_J304406")) * 10000) / 10000).ToString("0.0000")    '6
                     strRec &= "," & readr("tb2_J304506")                                            '6
-                    strRec &= "," & If(readr("tb2_J304007") <> "", """" & readr("tb2_J304007") & """", "")            '7
+                    strRec &= "," & If(readr("tb2_J304007") <> "", """" & Replace(readr("tb2_J304007"), """", """""") & """", "")            '7
                     strRec &= "," & readr("tb2_J304107")                                            '7
                     strRec &= "," & (Fix(Decimal.Parse(readr("tb2_J304407")) * 10000) / 10000).ToString("0.0000")    '7
                     strRec &= "," & readr("tb2_J304507")                                            '7
@@ -542,31 +542,31 @@ Partial Public Class FPDCLASSjcsv
                     strRec &= "," & readr("tb2_J3215")
                     strRec &= "," & readr("tb2_J4021")
                     strRec &= "," & readr("tb2_J4031")
-                    strRec &= "," & If(readr("tb2_J404001") <> "", """" & readr("tb2_J404001") & """", "")            '1
+                    strRec &= "," & If(readr("tb2_J404001") <> "", """" & Replace(readr("tb2_J404001"), """", """""") & """", "")            '1
                     strRec &= "," & readr("tb2_J404101")                                            '1
                     strRec &= "," & (Fix(Decimal.Parse(readr("tb2_J404401")) * 10000) / 10000).ToString("0.0000")    '1
                     strRec &= "," & readr("tb2_J404501")                                            '1
-                    strRec &= "," & If(readr("tb2_J404002") <> "", """" & readr("tb2_J404002") & """", "")            '2
+                    strRec &= "," & If(readr("tb2_J404002") <> "", """" & Replace(readr("tb2_J404002"), """", """""") & """", "")            '2
                     strRec &= "," & readr("tb2_J404102")                                            '2
                     strRec &= "," & (Fix(Decimal.Parse(readr("tb2_J404402")) * 10000) / 10000).ToString("0.0000")    '2
                     strRec &= "," & readr("tb2_J404502")                                            '2
-                    strRec &= "," & If(readr("tb2_J404003") <> "", """" & readr("tb2_J404003") & """", "")            '3
+                    strRec &= "," & If(readr("tb2_J404003") <> "", """" & Replace(readr("tb2_J404003"), """", """""") & """", "")            '3
                     strRec &= "," & readr("tb2_J404103")                                            '3
                     strRec &= "," & (Fix(Decimal.Parse(readr("tb2_J404403")) * 10000) / 10000).ToString("0.0000")    '3
                     strRec &= "," & readr("tb2_J404503")                                            '3
-                    strRec &= "," & If(readr("tb2_J404004") <> "", """" & readr("tb2_J404004") & """", "")            '4
+                    strRec &= "," & If(readr("tb2_J404004") <> "", """" & Replace(readr("tb2_J404004"), """", """""") & """", "")            '4
                     strRec &= "," & readr("tb2_J404104")                                            '4
                     strRec &= "," & (Fix(Decimal.Parse(readr("tb2_J404404")) * 10000) / 10000).ToString("0.0000")    '4
                     strRec &= "," & readr("tb2_J404504")                                            '4
-                    strRec &= "," & If(readr("tb2_J404005") <> "", """" & readr("tb2_J404005") & """", "")            '5
+                    strRec &= "," & If(readr("tb2_J404005") <> "", """" & Replace(readr("tb2_J404005"), """", """""") & """", "")            '5
                     strRec &= "," & readr("tb2_J404105")                                            '5
                     strRec &= "," & (Fix(Decimal.Parse(readr("tb2_J404405")) * 10000) / 10000).ToString("0.0000")    '5
                     strRec &= "," & readr("tb2_J404505")                                            '5
-                    strRec &= "," & If(readr("tb2_J404006") <> "", """" & readr("tb2_J404006") & """", "")            '6
+                    strRec &= "," & If(readr("tb2_J404006") <> "", """" & Replace(readr("tb2_J404006"), """", """""") & """", "")            '6
                     strRec &= "," & readr("tb2_J404106")                                            '6
                     strRec &= "," & (Fix(Decimal.Parse(readr("tb2_J404406")) * 10000) / 10000).ToString("0.0000")    '6
                     strRec &= "," & readr("tb2_J404506")                                            '6
-                    strRec &= "," & If(readr("tb2_J404007") <> "", """" & readr("tb2_J404007") & """", "")            '7
+                    strRec &= "," & If(readr("tb2_J404007") <> "", """" & Replace(readr("tb2_J404007"), """", """""") & """", "")            '7
                     strRec &= "," & readr("tb2_J404107")                                            '7
                     strRec &= "," & (Fix(Decimal.Parse(readr("tb2_J404407")) * 10000) / 10000).ToString("0.0000")    '7
                     strRec &= "," & readr("tb2_J404507")                                            '7

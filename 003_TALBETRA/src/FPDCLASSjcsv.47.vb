@@ -293,7 +293,7 @@ Partial Public Class FPDCLASSjcsv
                     line &= "," & (Val(HIHO_DR("tb1_HCD"))).ToString("000")
 
                     '   保険者名
-                    line &= "," & If(Refer("保険者マスタ", "HNM", "TCD=" & HIHO_DR("tb1_TCD") & " AND " & "HCD" & "=" & HIHO_DR("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & HIHO_DR("tb1_TCD") & " AND " & "HCD" & "=" & HIHO_DR("tb1_HCD")) & """", "")
+                    line &= "," & If(Refer("保険者マスタ", "HNM", "TCD=" & HIHO_DR("tb1_TCD") & " AND " & "HCD" & "=" & HIHO_DR("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & HIHO_DR("tb1_TCD") & " AND " & "HCD" & "=" & HIHO_DR("tb1_HCD")), """", """""") & """", "")
 
                     'J2021
                     line &= "," & HIHO_DR("tb1_J2021")
@@ -301,7 +301,7 @@ Partial Public Class FPDCLASSjcsv
                     line &= "," & HIHO_DR("tb1_J2031")
 
                     'J2040
-                    line &= "," & If(HIHO_DR("tb1_J204001") <> "", """" & HIHO_DR("tb1_J204001") & """", "")
+                    line &= "," & If(HIHO_DR("tb1_J204001") <> "", """" & Replace(HIHO_DR("tb1_J204001"), """", """""") & """", "")
                     'J2041
                     line &= "," & HIHO_DR("tb1_J204101")
                     'J2044
@@ -309,7 +309,7 @@ Partial Public Class FPDCLASSjcsv
                     'J2045
                     line &= "," & HIHO_DR("tb1_J204501")
                     'J2050
-                    line &= "," & If(HIHO_DR("tb1_J204002") <> "", """" & HIHO_DR("tb1_J204002") & """", "")
+                    line &= "," & If(HIHO_DR("tb1_J204002") <> "", """" & Replace(HIHO_DR("tb1_J204002"), """", """""") & """", "")
                     'J2051
                     line &= "," & HIHO_DR("tb1_J204102")
                     'J2054
@@ -317,7 +317,7 @@ Partial Public Class FPDCLASSjcsv
                     'J2055
                     line &= "," & HIHO_DR("tb1_J204502")
                     'J2060
-                    line &= "," & If(HIHO_DR("tb1_J204003") <> "", """" & HIHO_DR("tb1_J204003") & """", "")
+                    line &= "," & If(HIHO_DR("tb1_J204003") <> "", """" & Replace(HIHO_DR("tb1_J204003"), """", """""") & """", "")
                     'J2061
                     line &= "," & HIHO_DR("tb1_J204103")
                     'J2064
@@ -325,7 +325,7 @@ Partial Public Class FPDCLASSjcsv
                     'J2065
                     line &= "," & HIHO_DR("tb1_J204503")
                     'J2070
-                    line &= "," & If(HIHO_DR("tb1_J204004") <> "", """" & HIHO_DR("tb1_J204004") & """", "")
+                    line &= "," & If(HIHO_DR("tb1_J204004") <> "", """" & Replace(HIHO_DR("tb1_J204004"), """", """""") & """", "")
                     'J2071
                     line &= "," & HIHO_DR("tb1_J204104")
                     'J2074
@@ -333,7 +333,7 @@ Partial Public Class FPDCLASSjcsv
                     'J2075
                     line &= "," & HIHO_DR("tb1_J204504")
                     'J2080
-                    line &= "," & If(HIHO_DR("tb1_J204005") <> "", """" & HIHO_DR("tb1_J204005") & """", "")
+                    line &= "," & If(HIHO_DR("tb1_J204005") <> "", """" & Replace(HIHO_DR("tb1_J204005"), """", """""") & """", "")
                     'J2081
                     line &= "," & HIHO_DR("tb1_J204105")
                     'J2084
@@ -341,7 +341,7 @@ Partial Public Class FPDCLASSjcsv
                     'J2085
                     line &= "," & HIHO_DR("tb1_J204505")
                     'J2090
-                    line &= "," & If(HIHO_DR("tb1_J204006") <> "", """" & HIHO_DR("tb1_J204006") & """", "")
+                    line &= "," & If(HIHO_DR("tb1_J204006") <> "", """" & Replace(HIHO_DR("tb1_J204006"), """", """""") & """", "")
                     'J2091
                     line &= "," & HIHO_DR("tb1_J204106")
                     'J2094
@@ -349,7 +349,7 @@ Partial Public Class FPDCLASSjcsv
                     'J2095
                     line &= "," & HIHO_DR("tb1_J204506")
                     'J2100
-                    line &= "," & If(HIHO_DR("tb1_J204007") <> "", """" & HIHO_DR("tb1_J204007") & """", "")
+                    line &= "," & If(HIHO_DR("tb1_J204007") <> "", """" & Replace(HIHO_DR("tb1_J204007"), """", """""") & """", "")
                     'J2101
                     line &= "," & HIHO_DR("tb1_J204107")
                     'J2104
@@ -372,7 +372,7 @@ Partial Public Class FPDCLASSjcsv
                     line &= "," & HIHO_DR("tb2_J3031")
 
                     'J3040
-                    line &= "," & If(HIHO_DR("tb2_J304001") <> "", """" & HIHO_DR("tb2_J304001") & """", "")
+                    line &= "," & If(HIHO_DR("tb2_J304001") <> "", """" & Replace(HIHO_DR("tb2_J304001"), """", """""") & """", "")
                     'J3041
                     line &= "," & HIHO_DR("tb2_J304101")
                     'J3044
@@ -380,7 +380,7 @@ Partial Public Class FPDCLASSjcsv
                     'J3045
                     line &= "," & HIHO_DR("tb2_J304501")
                     'J3050
-                    line &= "," & If(HIHO_DR("tb2_J304002") <> "", """" & HIHO_DR("tb2_J304002") & """", "")
+                    line &= "," & If(HIHO_DR("tb2_J304002") <> "", """" & Replace(HIHO_DR("tb2_J304002"), """", """""") & """", "")
                     'J3051
                     line &= "," & HIHO_DR("tb2_J304102")
                     'J3054
@@ -388,7 +388,7 @@ Partial Public Class FPDCLASSjcsv
                     'J3055
                     line &= "," & HIHO_DR("tb2_J304502")
                     'J3060
-                    line &= "," & If(HIHO_DR("tb2_J304003") <> "", """" & HIHO_DR("tb2_J304003") & """", "")
+                    line &= "," & If(HIHO_DR("tb2_J304003") <> "", """" & Replace(HIHO_DR("tb2_J304003"), """", """""") & """", "")
                     'J3061
                     line &= "," & HIHO_DR("tb2_J304103")
                     'J3064
@@ -396,7 +396,7 @@ Partial Public Class FPDCLASSjcsv
                     'J3065
                     line &= "," & HIHO_DR("tb2_J304503")
                     'J3070
-                    line &= "," & If(HIHO_DR("tb2_J304004") <> "", """" & HIHO_DR("tb2_J304004") & """", "")
+                    line &= "," & If(HIHO_DR("tb2_J304004") <> "", """" & Replace(HIHO_DR("tb2_J304004"), """", """""") & """", "")
                     'J3071
                     line &= "," & HIHO_DR("tb2_J304104")
                     'J3074
@@ -404,7 +404,7 @@ Partial Public Class FPDCLASSjcsv
                     'J3075
                     line &= "," & HIHO_DR("tb2_J304504")
                     'J3080
-                    line &= "," & If(HIHO_DR("tb2_J304005") <> "", """" & HIHO_DR("tb2_J304005") & """", "")
+                    line &= "," & If(HIHO_DR("tb2_J304005") <> "", """" & Replace(HIHO_DR("tb2_J304005"), """", """""") & """", "")
                     'J3081
                     line &= "," & HIHO_DR("tb2_J304105")
                     'J3084
@@ -412,7 +412,7 @@ Partial Public Class FPDCLASSjcsv
                     'J3085
                     line &= "," & HIHO_DR("tb2_J304505")
                     'J3090
-                    line &= "," & If(HIHO_DR("tb2_J304006") <> "", """" & HIHO_DR("tb2_J304006") & """", "")
+                    line &= "," & If(HIHO_DR("tb2_J304006") <> "", """" & Replace(HIHO_DR("tb2_J304006"), """", """""") & """", "")
                     'J3091
                     line &= "," & HIHO_DR("tb2_J304106")
                     'J3094
@@ -420,7 +420,7 @@ Partial Public Class FPDCLASSjcsv
                     'J3095
                     line &= "," & HIHO_DR("tb2_J304506")
                     'J3100
-                    line &= "," & If(HIHO_DR("tb2_J304007") <> "", """" & HIHO_DR("tb2_J304007") & """", "")
+                    line &= "," & If(HIHO_DR("tb2_J304007") <> "", """" & Replace(HIHO_DR("tb2_J304007"), """", """""") & """", "")
                     'J3101
                     line &= "," & HIHO_DR("tb2_J304107")
                     'J3104

@@ -349,7 +349,7 @@ Partial Public Class FPDCLASSjcsv
                     ' The name is looked up by prefecture and insurer number. It is quoted only
                     ' when the lookup returns text; otherwise the field is left bare and empty, so
                     ' the column count stays the same.
-                    w_reckey = w_reckey & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & ds("tb1_TCD") & " AND " & "HCD" & "=" & ds("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & ds("tb1_TCD") & " AND " & "HCD" & "=" & ds("tb1_HCD")) & """", "")
+                    w_reckey = w_reckey & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & ds("tb1_TCD") & " AND " & "HCD" & "=" & ds("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & ds("tb1_TCD") & " AND " & "HCD" & "=" & ds("tb1_HCD")), """", """""") & """", "")
                     ' Truncates toward zero at 8 decimal places instead of rounding, then always
                     ' prints 8 decimals. For example, 0.123456789 becomes 12345678.9 after
                     ' scaling, Fix gives 12345678, and the output is 0.12345678. A value of 1.5

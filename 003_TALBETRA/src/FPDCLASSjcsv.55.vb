@@ -346,7 +346,7 @@ Partial Public Class FPDCLASSjcsv
                     CSVREC = CSVREC & "," & Val(Reader.Item("tb1_HCD")).ToString("000")
                     ' The name is quoted only when the lookup returns text. An empty lookup leaves
                     ' an empty, unquoted field, so the column count stays the same.
-                    CSVREC = CSVREC & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & Reader.Item("tb1_TCD") & " AND " & "HCD" & "=" & Reader.Item("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & Reader.Item("tb1_TCD") & " AND " & "HCD" & "=" & Reader.Item("tb1_HCD")) & """", "")
+                    CSVREC = CSVREC & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & Reader.Item("tb1_TCD") & " AND " & "HCD" & "=" & Reader.Item("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & Reader.Item("tb1_TCD") & " AND " & "HCD" & "=" & Reader.Item("tb1_HCD")), """", """""") & """", "")
                     ' Fix truncates toward zero and does not round, and the format then pads to
                     ' exactly eight decimals. For example, 0.123456789 gives "0.12345678",
                     ' -1.999999999 gives "-1.99999999", and 0.5 gives "0.50000000". Decimal.Parse

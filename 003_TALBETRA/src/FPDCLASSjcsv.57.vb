@@ -321,7 +321,7 @@ Partial Public Class FPDCLASSjcsv
                     ' The master lookup runs twice per row, once to test and once to write. A
                     ' blank result produces an empty unquoted field, which keeps the column count
                     ' unchanged.
-                    sLine = sLine & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & rd("tb1_TCD") & " AND " & "HCD" & "=" & rd("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & rd("tb1_TCD") & " AND " & "HCD" & "=" & rd("tb1_HCD")) & """", "")
+                    sLine = sLine & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & rd("tb1_TCD") & " AND " & "HCD" & "=" & rd("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & rd("tb1_TCD") & " AND " & "HCD" & "=" & rd("tb1_HCD")), """", """""") & """", "")
                     ' Truncates toward zero at 8 decimal places instead of rounding. For example,
                     ' 0.123456789 becomes 12345678.9, Fix gives 12345678, and the output is
                     ' 0.12345678. For -0.123456789 the output is -0.12345678. A value that cannot

@@ -326,7 +326,7 @@ Partial Public Class FPDCLASSjcsv
                     WPTXT &= "," & Val(dr("tb1_HCD")).ToString("000")
                     ' The name is quoted only when the lookup returns text. An empty result leaves
                     ' an empty, unquoted field so the column count stays fixed.
-                    WPTXT &= "," & If(Refer("保険者マスタ", "HNM", "TCD=" & dr("tb1_TCD") & " AND " & "HCD" & "=" & dr("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & dr("tb1_TCD") & " AND " & "HCD" & "=" & dr("tb1_HCD")) & """", "")
+                    WPTXT &= "," & If(Refer("保険者マスタ", "HNM", "TCD=" & dr("tb1_TCD") & " AND " & "HCD" & "=" & dr("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & dr("tb1_TCD") & " AND " & "HCD" & "=" & dr("tb1_HCD")), """", """""") & """", "")
                     ' This truncates toward zero to 8 decimal places and always prints 8 digits.
                     ' For example 1.234567891 gives 1.23456789, 0.5 gives 0.50000000, and
                     ' -1.234567899 gives -1.23456789.

@@ -326,7 +326,7 @@ Partial Public Class FPDCLASSjcsv
                     strOUT += "," & Val(objReader!tb1_HCD).ToString("000")
                     ' The name is looked up twice with the same condition. A missing or empty name
                     ' gives an empty, unquoted field.
-                    strOUT += "," & If(Refer("保険者マスタ", "HNM", "" & "TCD=" & objReader!tb1_TCD & " AND " & "HCD" & "=" & objReader!tb1_HCD) <> "", """" & Refer("保険者マスタ", "HNM", "" & "TCD=" & objReader!tb1_TCD & " AND " & "HCD" & "=" & objReader!tb1_HCD) & """", "")
+                    strOUT += "," & If(Refer("保険者マスタ", "HNM", "" & "TCD=" & objReader!tb1_TCD & " AND " & "HCD" & "=" & objReader!tb1_HCD) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "" & "TCD=" & objReader!tb1_TCD & " AND " & "HCD" & "=" & objReader!tb1_HCD), """", """""") & """", "")
                     ' This truncates toward zero at eight decimals, then always prints eight
                     ' places. For example, 1.234567899 gives 1.23456789, -0.123456789 gives
                     ' -0.12345678 and 2 gives 2.00000000. A NULL here cannot be parsed, and it

@@ -149,7 +149,7 @@ Partial Public Class FPDCLASSjcsv
                     strWRK = strWRK & "," & Val(RecData2("tb1_HCD")).ToString("000")
                     ' Refer is called twice per row. An empty name leaves the field empty and
                     ' unquoted; any other name is wrapped in double quotes.
-                    strWRK = strWRK & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & RecData2("tb1_TCD") & " AND " & "HCD" & "=" & RecData2("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & RecData2("tb1_TCD") & " AND " & "HCD" & "=" & RecData2("tb1_HCD")) & """", "")
+                    strWRK = strWRK & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & RecData2("tb1_TCD") & " AND " & "HCD" & "=" & RecData2("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & RecData2("tb1_TCD") & " AND " & "HCD" & "=" & RecData2("tb1_HCD")), """", """""") & """", "")
 
                     strWRK = strWRK & "," & RecData2("tb1_J0004")
                     strWRK = strWRK & "," & RecData2("tb1_J0014")
@@ -321,7 +321,7 @@ Partial Public Class FPDCLASSjcsv
                     strWRK = strWRK & """" & GetWareki2(RecData2("tb1_NENDO"), "ggJJ年度") & """"
                     ' Padded to three digits, e.g. 45 gives "045".
                     strWRK = strWRK & "," & Val(RecData2("tb1_HCD")).ToString("000")
-                    strWRK = strWRK & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & RecData2("tb1_TCD") & " AND " & "HCD" & "=" & RecData2("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & RecData2("tb1_TCD") & " AND " & "HCD" & "=" & RecData2("tb1_HCD")) & """", "")
+                    strWRK = strWRK & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & RecData2("tb1_TCD") & " AND " & "HCD" & "=" & RecData2("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & RecData2("tb1_TCD") & " AND " & "HCD" & "=" & RecData2("tb1_HCD")), """", """""") & """", "")
 
                     strWRK = strWRK & "," & RecData2("tb1_J0011")
                     strWRK = strWRK & "," & RecData2("tb1_J0012")

@@ -309,7 +309,7 @@ Partial Public Class FPDCLASSjcsv
                     '  保険者番号
                     stw += "," & Val(fe_DR.Item("tb1_HCD")).ToString("000")
                     '  保険者名称
-                    stw += "," & If(Refer("保険者マスタ", "HNM", "TCD=" & fe_DR.Item("tb1_TCD") & " AND " & "HCD" & "=" & fe_DR.Item("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & fe_DR.Item("tb1_TCD") & " AND " & "HCD" & "=" & fe_DR.Item("tb1_HCD")) & """", "")
+                    stw += "," & If(Refer("保険者マスタ", "HNM", "TCD=" & fe_DR.Item("tb1_TCD") & " AND " & "HCD" & "=" & fe_DR.Item("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & fe_DR.Item("tb1_TCD") & " AND " & "HCD" & "=" & fe_DR.Item("tb1_HCD")), """", """""") & """", "")
                     ' Truncates toward zero at 8 decimal places and always prints 8 decimals. For
                     ' example, 1.234567899 becomes 123456789.9 after scaling, Fix gives 123456789,
                     ' and the result prints as 1.23456789. Rounding here would print 1.23456790

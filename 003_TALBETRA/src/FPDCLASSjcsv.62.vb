@@ -836,7 +836,7 @@ Partial Public Class FPDCLASSjcsv
                     ' an empty result and once for the value itself. An empty result leaves the
                     ' field empty and unquoted, and any other name is quoted. A change to the
                     ' criterion has to be made in both calls so they keep asking the same thing.
-                    mySWK = mySWK & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & dbWK1("tb1_TCD") & " AND " & "HCD" & "=" & dbWK1("tb1_HCD")) <> "", ControlChars.Quote & Refer("保険者マスタ", "HNM", "TCD=" & dbWK1("tb1_TCD") & " AND " & "HCD" & "=" & dbWK1("tb1_HCD")) & ControlChars.Quote, "") '1の3
+                    mySWK = mySWK & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & dbWK1("tb1_TCD") & " AND " & "HCD" & "=" & dbWK1("tb1_HCD")) <> "", ControlChars.Quote & Replace(Refer("保険者マスタ", "HNM", "TCD=" & dbWK1("tb1_TCD") & " AND " & "HCD" & "=" & dbWK1("tb1_HCD")), ControlChars.Quote, ControlChars.Quote & ControlChars.Quote) & ControlChars.Quote, "") '1の3
                     ' J0151 comes from JISY08KF722 for this line's NENDO, TCD and HCD and the
                     ' chosen category. It is cut, not rounded, to eight decimals. 0.123456789
                     ' becomes 12345678.9 after scaling, Fix drops the fraction, and dividing back
@@ -849,7 +849,7 @@ Partial Public Class FPDCLASSjcsv
                     ' an empty, unquoted field, and anything else is wrapped in double quotes. The
                     ' DBNull test has to stay outermost. The ternary If evaluates only the branch
                     ' it picks, so the comparison with "" only ever sees values that are not null.
-                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb1_J101001")), "", If(dbWK1("tb1_J101001") <> "", ControlChars.Quote & dbWK1("tb1_J101001") & ControlChars.Quote, "")) 'J101001
+                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb1_J101001")), "", If(dbWK1("tb1_J101001") <> "", ControlChars.Quote & Replace(dbWK1("tb1_J101001"), ControlChars.Quote, ControlChars.Quote & ControlChars.Quote) & ControlChars.Quote, "")) 'J101001
                     mySWK = mySWK & "," & dbWK1("tb1_J101101") 'J101101
                     mySWK = mySWK & "," & dbWK1("tb1_J101201") 'J101201
                     mySWK = mySWK & "," & dbWK1("tb1_J101301") 'J101301
@@ -870,7 +870,7 @@ Partial Public Class FPDCLASSjcsv
                     ' Each later group repeats the ten-column pattern of group 01. Only the last
                     ' two digits of the column name change, from 01 up to 09, in step with the
                     ' header groups ① to ⑨.
-                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb1_J101002")), "", If(dbWK1("tb1_J101002") <> "", ControlChars.Quote & dbWK1("tb1_J101002") & ControlChars.Quote, "")) 'J101002
+                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb1_J101002")), "", If(dbWK1("tb1_J101002") <> "", ControlChars.Quote & Replace(dbWK1("tb1_J101002"), ControlChars.Quote, ControlChars.Quote & ControlChars.Quote) & ControlChars.Quote, "")) 'J101002
                     mySWK = mySWK & "," & dbWK1("tb1_J101102") 'J101102
                     mySWK = mySWK & "," & dbWK1("tb1_J101202") 'J101202
                     mySWK = mySWK & "," & dbWK1("tb1_J101302") 'J101302
@@ -880,7 +880,7 @@ Partial Public Class FPDCLASSjcsv
                     mySWK = mySWK & "," & (Fix(Decimal.Parse(CStr(dbWK1("tb1_J101702"))) * 10000) / 10000).ToString("0.0000") 'J101702
                     mySWK = mySWK & "," & dbWK1("tb1_J101802") 'J101802
                     mySWK = mySWK & "," & dbWK1("tb1_J101902") 'J101902
-                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb1_J101003")), "", If(dbWK1("tb1_J101003") <> "", ControlChars.Quote & dbWK1("tb1_J101003") & ControlChars.Quote, "")) 'J101003
+                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb1_J101003")), "", If(dbWK1("tb1_J101003") <> "", ControlChars.Quote & Replace(dbWK1("tb1_J101003"), ControlChars.Quote, ControlChars.Quote & ControlChars.Quote) & ControlChars.Quote, "")) 'J101003
                     mySWK = mySWK & "," & dbWK1("tb1_J101103") 'J101103
                     mySWK = mySWK & "," & dbWK1("tb1_J101203") 'J101203
                     mySWK = mySWK & "," & dbWK1("tb1_J101303") 'J101303
@@ -890,7 +890,7 @@ Partial Public Class FPDCLASSjcsv
                     mySWK = mySWK & "," & (Fix(Decimal.Parse(CStr(dbWK1("tb1_J101703"))) * 10000) / 10000).ToString("0.0000") 'J101703
                     mySWK = mySWK & "," & dbWK1("tb1_J101803") 'J101803
                     mySWK = mySWK & "," & dbWK1("tb1_J101903") 'J101903
-                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb1_J101004")), "", If(dbWK1("tb1_J101004") <> "", ControlChars.Quote & dbWK1("tb1_J101004") & ControlChars.Quote, "")) 'J101004
+                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb1_J101004")), "", If(dbWK1("tb1_J101004") <> "", ControlChars.Quote & Replace(dbWK1("tb1_J101004"), ControlChars.Quote, ControlChars.Quote & ControlChars.Quote) & ControlChars.Quote, "")) 'J101004
                     mySWK = mySWK & "," & dbWK1("tb1_J101104") 'J101104
                     mySWK = mySWK & "," & dbWK1("tb1_J101204") 'J101204
                     mySWK = mySWK & "," & dbWK1("tb1_J101304") 'J101304
@@ -900,7 +900,7 @@ Partial Public Class FPDCLASSjcsv
                     mySWK = mySWK & "," & (Fix(Decimal.Parse(CStr(dbWK1("tb1_J101704"))) * 10000) / 10000).ToString("0.0000") 'J101704
                     mySWK = mySWK & "," & dbWK1("tb1_J101804") 'J101804
                     mySWK = mySWK & "," & dbWK1("tb1_J101904") 'J101904
-                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb1_J101005")), "", If(dbWK1("tb1_J101005") <> "", ControlChars.Quote & dbWK1("tb1_J101005") & ControlChars.Quote, "")) 'J101005
+                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb1_J101005")), "", If(dbWK1("tb1_J101005") <> "", ControlChars.Quote & Replace(dbWK1("tb1_J101005"), ControlChars.Quote, ControlChars.Quote & ControlChars.Quote) & ControlChars.Quote, "")) 'J101005
                     mySWK = mySWK & "," & dbWK1("tb1_J101105") 'J101105
                     mySWK = mySWK & "," & dbWK1("tb1_J101205") 'J101205
                     mySWK = mySWK & "," & dbWK1("tb1_J101305") 'J101305
@@ -910,7 +910,7 @@ Partial Public Class FPDCLASSjcsv
                     mySWK = mySWK & "," & (Fix(Decimal.Parse(CStr(dbWK1("tb1_J101705"))) * 10000) / 10000).ToString("0.0000") 'J101705
                     mySWK = mySWK & "," & dbWK1("tb1_J101805") 'J101805
                     mySWK = mySWK & "," & dbWK1("tb1_J101905") 'J101905
-                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb1_J101006")), "", If(dbWK1("tb1_J101006") <> "", ControlChars.Quote & dbWK1("tb1_J101006") & ControlChars.Quote, "")) 'J101006
+                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb1_J101006")), "", If(dbWK1("tb1_J101006") <> "", ControlChars.Quote & Replace(dbWK1("tb1_J101006"), ControlChars.Quote, ControlChars.Quote & ControlChars.Quote) & ControlChars.Quote, "")) 'J101006
                     mySWK = mySWK & "," & dbWK1("tb1_J101106") 'J101106
                     mySWK = mySWK & "," & dbWK1("tb1_J101206") 'J101206
                     mySWK = mySWK & "," & dbWK1("tb1_J101306") 'J101306
@@ -920,7 +920,7 @@ Partial Public Class FPDCLASSjcsv
                     mySWK = mySWK & "," & (Fix(Decimal.Parse(CStr(dbWK1("tb1_J101706"))) * 10000) / 10000).ToString("0.0000") 'J101706
                     mySWK = mySWK & "," & dbWK1("tb1_J101806") 'J101806
                     mySWK = mySWK & "," & dbWK1("tb1_J101906") 'J101906
-                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb1_J101007")), "", If(dbWK1("tb1_J101007") <> "", ControlChars.Quote & dbWK1("tb1_J101007") & ControlChars.Quote, "")) 'J101007
+                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb1_J101007")), "", If(dbWK1("tb1_J101007") <> "", ControlChars.Quote & Replace(dbWK1("tb1_J101007"), ControlChars.Quote, ControlChars.Quote & ControlChars.Quote) & ControlChars.Quote, "")) 'J101007
                     mySWK = mySWK & "," & dbWK1("tb1_J101107") 'J101107
                     mySWK = mySWK & "," & dbWK1("tb1_J101207") 'J101207
                     mySWK = mySWK & "," & dbWK1("tb1_J101307") 'J101307
@@ -930,7 +930,7 @@ Partial Public Class FPDCLASSjcsv
                     mySWK = mySWK & "," & (Fix(Decimal.Parse(CStr(dbWK1("tb1_J101707"))) * 10000) / 10000).ToString("0.0000") 'J101707
                     mySWK = mySWK & "," & dbWK1("tb1_J101807") 'J101807
                     mySWK = mySWK & "," & dbWK1("tb1_J101907") 'J101907
-                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb1_J101008")), "", If(dbWK1("tb1_J101008") <> "", ControlChars.Quote & dbWK1("tb1_J101008") & ControlChars.Quote, "")) 'J101008
+                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb1_J101008")), "", If(dbWK1("tb1_J101008") <> "", ControlChars.Quote & Replace(dbWK1("tb1_J101008"), ControlChars.Quote, ControlChars.Quote & ControlChars.Quote) & ControlChars.Quote, "")) 'J101008
                     mySWK = mySWK & "," & dbWK1("tb1_J101108") 'J101108
                     mySWK = mySWK & "," & dbWK1("tb1_J101208") 'J101208
                     mySWK = mySWK & "," & dbWK1("tb1_J101308") 'J101308
@@ -942,7 +942,7 @@ Partial Public Class FPDCLASSjcsv
                     mySWK = mySWK & "," & dbWK1("tb1_J101908") 'J101908
                     ' Group 09 is the last group of section 2-1 (header J1090 to J1099). The
                     ' section 2-2 lookups follow directly after it.
-                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb1_J101009")), "", If(dbWK1("tb1_J101009") <> "", ControlChars.Quote & dbWK1("tb1_J101009") & ControlChars.Quote, "")) 'J101009
+                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb1_J101009")), "", If(dbWK1("tb1_J101009") <> "", ControlChars.Quote & Replace(dbWK1("tb1_J101009"), ControlChars.Quote, ControlChars.Quote & ControlChars.Quote) & ControlChars.Quote, "")) 'J101009
                     mySWK = mySWK & "," & dbWK1("tb1_J101109") 'J101109
                     mySWK = mySWK & "," & dbWK1("tb1_J101209") 'J101209
                     mySWK = mySWK & "," & dbWK1("tb1_J101309") 'J101309
@@ -968,7 +968,7 @@ Partial Public Class FPDCLASSjcsv
                     mySWK = mySWK & "," & CStr(Refer2("JISY08KF722", "J1509", "NENDO='" & dbWK1("tb1_NENDO") & "' AND " & "TCD" & "=" & dbWK1("tb1_TCD") & " AND " & "HCD" & "=" & dbWK1("tb1_HCD") & " AND " & "KBN" & "=" & "'" & myKBN & "'")) 'J1509
                     ' The tb2 groups repeat the tb1 layout exactly: ten columns each, with text at
                     ' item 0 and the ratio at item 7.
-                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb2_J201001")), "", If(dbWK1("tb2_J201001") <> "", ControlChars.Quote & dbWK1("tb2_J201001") & ControlChars.Quote, "")) 'J201001
+                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb2_J201001")), "", If(dbWK1("tb2_J201001") <> "", ControlChars.Quote & Replace(dbWK1("tb2_J201001"), ControlChars.Quote, ControlChars.Quote & ControlChars.Quote) & ControlChars.Quote, "")) 'J201001
                     mySWK = mySWK & "," & dbWK1("tb2_J201101") 'J201101
                     mySWK = mySWK & "," & dbWK1("tb2_J201201") 'J201201
                     mySWK = mySWK & "," & dbWK1("tb2_J201301") 'J201301
@@ -980,7 +980,7 @@ Partial Public Class FPDCLASSjcsv
                     mySWK = mySWK & "," & (Fix(Decimal.Parse(CStr(dbWK1("tb2_J201701"))) * 10000) / 10000).ToString("0.0000") 'J201701
                     mySWK = mySWK & "," & dbWK1("tb2_J201801") 'J201801
                     mySWK = mySWK & "," & dbWK1("tb2_J201901") 'J201901
-                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb2_J201002")), "", If(dbWK1("tb2_J201002") <> "", ControlChars.Quote & dbWK1("tb2_J201002") & ControlChars.Quote, "")) 'J201002
+                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb2_J201002")), "", If(dbWK1("tb2_J201002") <> "", ControlChars.Quote & Replace(dbWK1("tb2_J201002"), ControlChars.Quote, ControlChars.Quote & ControlChars.Quote) & ControlChars.Quote, "")) 'J201002
                     mySWK = mySWK & "," & dbWK1("tb2_J201102") 'J201102
                     mySWK = mySWK & "," & dbWK1("tb2_J201202") 'J201202
                     mySWK = mySWK & "," & dbWK1("tb2_J201302") 'J201302
@@ -990,7 +990,7 @@ Partial Public Class FPDCLASSjcsv
                     mySWK = mySWK & "," & (Fix(Decimal.Parse(CStr(dbWK1("tb2_J201702"))) * 10000) / 10000).ToString("0.0000") 'J201702
                     mySWK = mySWK & "," & dbWK1("tb2_J201802") 'J201802
                     mySWK = mySWK & "," & dbWK1("tb2_J201902") 'J201902
-                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb2_J201003")), "", If(dbWK1("tb2_J201003") <> "", ControlChars.Quote & dbWK1("tb2_J201003") & ControlChars.Quote, "")) 'J201003
+                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb2_J201003")), "", If(dbWK1("tb2_J201003") <> "", ControlChars.Quote & Replace(dbWK1("tb2_J201003"), ControlChars.Quote, ControlChars.Quote & ControlChars.Quote) & ControlChars.Quote, "")) 'J201003
                     mySWK = mySWK & "," & dbWK1("tb2_J201103") 'J201103
                     mySWK = mySWK & "," & dbWK1("tb2_J201203") 'J201203
                     mySWK = mySWK & "," & dbWK1("tb2_J201303") 'J201303
@@ -1000,7 +1000,7 @@ Partial Public Class FPDCLASSjcsv
                     mySWK = mySWK & "," & (Fix(Decimal.Parse(CStr(dbWK1("tb2_J201703"))) * 10000) / 10000).ToString("0.0000") 'J201703
                     mySWK = mySWK & "," & dbWK1("tb2_J201803") 'J201803
                     mySWK = mySWK & "," & dbWK1("tb2_J201903") 'J201903
-                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb2_J201004")), "", If(dbWK1("tb2_J201004") <> "", ControlChars.Quote & dbWK1("tb2_J201004") & ControlChars.Quote, "")) 'J201004
+                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb2_J201004")), "", If(dbWK1("tb2_J201004") <> "", ControlChars.Quote & Replace(dbWK1("tb2_J201004"), ControlChars.Quote, ControlChars.Quote & ControlChars.Quote) & ControlChars.Quote, "")) 'J201004
                     mySWK = mySWK & "," & dbWK1("tb2_J201104") 'J201104
                     mySWK = mySWK & "," & dbWK1("tb2_J201204") 'J201204
                     mySWK = mySWK & "," & dbWK1("tb2_J201304") 'J201304
@@ -1010,7 +1010,7 @@ Partial Public Class FPDCLASSjcsv
                     mySWK = mySWK & "," & (Fix(Decimal.Parse(CStr(dbWK1("tb2_J201704"))) * 10000) / 10000).ToString("0.0000") 'J201704
                     mySWK = mySWK & "," & dbWK1("tb2_J201804") 'J201804
                     mySWK = mySWK & "," & dbWK1("tb2_J201904") 'J201904
-                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb2_J201005")), "", If(dbWK1("tb2_J201005") <> "", ControlChars.Quote & dbWK1("tb2_J201005") & ControlChars.Quote, "")) 'J201005
+                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb2_J201005")), "", If(dbWK1("tb2_J201005") <> "", ControlChars.Quote & Replace(dbWK1("tb2_J201005"), ControlChars.Quote, ControlChars.Quote & ControlChars.Quote) & ControlChars.Quote, "")) 'J201005
                     mySWK = mySWK & "," & dbWK1("tb2_J201105") 'J201105
                     mySWK = mySWK & "," & dbWK1("tb2_J201205") 'J201205
                     mySWK = mySWK & "," & dbWK1("tb2_J201305") 'J201305
@@ -1020,7 +1020,7 @@ Partial Public Class FPDCLASSjcsv
                     mySWK = mySWK & "," & (Fix(Decimal.Parse(CStr(dbWK1("tb2_J201705"))) * 10000) / 10000).ToString("0.0000") 'J201705
                     mySWK = mySWK & "," & dbWK1("tb2_J201805") 'J201805
                     mySWK = mySWK & "," & dbWK1("tb2_J201905") 'J201905
-                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb2_J201006")), "", If(dbWK1("tb2_J201006") <> "", ControlChars.Quote & dbWK1("tb2_J201006") & ControlChars.Quote, "")) 'J201006
+                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb2_J201006")), "", If(dbWK1("tb2_J201006") <> "", ControlChars.Quote & Replace(dbWK1("tb2_J201006"), ControlChars.Quote, ControlChars.Quote & ControlChars.Quote) & ControlChars.Quote, "")) 'J201006
                     mySWK = mySWK & "," & dbWK1("tb2_J201106") 'J201106
                     mySWK = mySWK & "," & dbWK1("tb2_J201206") 'J201206
                     mySWK = mySWK & "," & dbWK1("tb2_J201306") 'J201306
@@ -1030,7 +1030,7 @@ Partial Public Class FPDCLASSjcsv
                     mySWK = mySWK & "," & (Fix(Decimal.Parse(CStr(dbWK1("tb2_J201706"))) * 10000) / 10000).ToString("0.0000") 'J201706
                     mySWK = mySWK & "," & dbWK1("tb2_J201806") 'J201806
                     mySWK = mySWK & "," & dbWK1("tb2_J201906") 'J201906
-                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb2_J201007")), "", If(dbWK1("tb2_J201007") <> "", ControlChars.Quote & dbWK1("tb2_J201007") & ControlChars.Quote, "")) 'J201007
+                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb2_J201007")), "", If(dbWK1("tb2_J201007") <> "", ControlChars.Quote & Replace(dbWK1("tb2_J201007"), ControlChars.Quote, ControlChars.Quote & ControlChars.Quote) & ControlChars.Quote, "")) 'J201007
                     mySWK = mySWK & "," & dbWK1("tb2_J201107") 'J201107
                     mySWK = mySWK & "," & dbWK1("tb2_J201207") 'J201207
                     mySWK = mySWK & "," & dbWK1("tb2_J201307") 'J201307
@@ -1040,7 +1040,7 @@ Partial Public Class FPDCLASSjcsv
                     mySWK = mySWK & "," & (Fix(Decimal.Parse(CStr(dbWK1("tb2_J201707"))) * 10000) / 10000).ToString("0.0000") 'J201707
                     mySWK = mySWK & "," & dbWK1("tb2_J201807") 'J201807
                     mySWK = mySWK & "," & dbWK1("tb2_J201907") 'J201907
-                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb2_J201008")), "", If(dbWK1("tb2_J201008") <> "", ControlChars.Quote & dbWK1("tb2_J201008") & ControlChars.Quote, "")) 'J201008
+                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb2_J201008")), "", If(dbWK1("tb2_J201008") <> "", ControlChars.Quote & Replace(dbWK1("tb2_J201008"), ControlChars.Quote, ControlChars.Quote & ControlChars.Quote) & ControlChars.Quote, "")) 'J201008
                     mySWK = mySWK & "," & dbWK1("tb2_J201108") 'J201108
                     mySWK = mySWK & "," & dbWK1("tb2_J201208") 'J201208
                     mySWK = mySWK & "," & dbWK1("tb2_J201308") 'J201308
@@ -1050,7 +1050,7 @@ Partial Public Class FPDCLASSjcsv
                     mySWK = mySWK & "," & (Fix(Decimal.Parse(CStr(dbWK1("tb2_J201708"))) * 10000) / 10000).ToString("0.0000") 'J201708
                     mySWK = mySWK & "," & dbWK1("tb2_J201808") 'J201808
                     mySWK = mySWK & "," & dbWK1("tb2_J201908") 'J201908
-                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb2_J201009")), "", If(dbWK1("tb2_J201009") <> "", ControlChars.Quote & dbWK1("tb2_J201009") & ControlChars.Quote, "")) 'J201009
+                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb2_J201009")), "", If(dbWK1("tb2_J201009") <> "", ControlChars.Quote & Replace(dbWK1("tb2_J201009"), ControlChars.Quote, ControlChars.Quote & ControlChars.Quote) & ControlChars.Quote, "")) 'J201009
                     mySWK = mySWK & "," & dbWK1("tb2_J201109") 'J201109
                     mySWK = mySWK & "," & dbWK1("tb2_J201209") 'J201209
                     mySWK = mySWK & "," & dbWK1("tb2_J201309") 'J201309
@@ -1076,7 +1076,7 @@ Partial Public Class FPDCLASSjcsv
                     ' tb3 groups have nine columns, not ten. Item 6 is neither selected nor
                     ' written, so the ratio (item 7) directly follows item 5. The header for
                     ' section 4-1 skips J30n6 to match.
-                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb3_J301001")), "", If(dbWK1("tb3_J301001") <> "", ControlChars.Quote & dbWK1("tb3_J301001") & ControlChars.Quote, "")) 'J301001
+                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb3_J301001")), "", If(dbWK1("tb3_J301001") <> "", ControlChars.Quote & Replace(dbWK1("tb3_J301001"), ControlChars.Quote, ControlChars.Quote & ControlChars.Quote) & ControlChars.Quote, "")) 'J301001
                     mySWK = mySWK & "," & dbWK1("tb3_J301101") 'J301101
                     mySWK = mySWK & "," & dbWK1("tb3_J301201") 'J301201
                     mySWK = mySWK & "," & dbWK1("tb3_J301301") 'J301301
@@ -1087,7 +1087,7 @@ Partial Public Class FPDCLASSjcsv
                     mySWK = mySWK & "," & (Fix(Decimal.Parse(CStr(dbWK1("tb3_J301701"))) * 10000) / 10000).ToString("0.0000") 'J301701
                     mySWK = mySWK & "," & dbWK1("tb3_J301801") 'J301801
                     mySWK = mySWK & "," & dbWK1("tb3_J301901") 'J301901
-                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb3_J301002")), "", If(dbWK1("tb3_J301002") <> "", ControlChars.Quote & dbWK1("tb3_J301002") & ControlChars.Quote, "")) 'J301002
+                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb3_J301002")), "", If(dbWK1("tb3_J301002") <> "", ControlChars.Quote & Replace(dbWK1("tb3_J301002"), ControlChars.Quote, ControlChars.Quote & ControlChars.Quote) & ControlChars.Quote, "")) 'J301002
                     mySWK = mySWK & "," & dbWK1("tb3_J301102") 'J301102
                     mySWK = mySWK & "," & dbWK1("tb3_J301202") 'J301202
                     mySWK = mySWK & "," & dbWK1("tb3_J301302") 'J301302
@@ -1096,7 +1096,7 @@ Partial Public Class FPDCLASSjcsv
                     mySWK = mySWK & "," & (Fix(Decimal.Parse(CStr(dbWK1("tb3_J301702"))) * 10000) / 10000).ToString("0.0000") 'J301702
                     mySWK = mySWK & "," & dbWK1("tb3_J301802") 'J301802
                     mySWK = mySWK & "," & dbWK1("tb3_J301902") 'J301902
-                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb3_J301003")), "", If(dbWK1("tb3_J301003") <> "", ControlChars.Quote & dbWK1("tb3_J301003") & ControlChars.Quote, "")) 'J301003
+                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb3_J301003")), "", If(dbWK1("tb3_J301003") <> "", ControlChars.Quote & Replace(dbWK1("tb3_J301003"), ControlChars.Quote, ControlChars.Quote & ControlChars.Quote) & ControlChars.Quote, "")) 'J301003
                     mySWK = mySWK & "," & dbWK1("tb3_J301103") 'J301103
                     mySWK = mySWK & "," & dbWK1("tb3_J301203") 'J301203
                     mySWK = mySWK & "," & dbWK1("tb3_J301303") 'J301303
@@ -1105,7 +1105,7 @@ Partial Public Class FPDCLASSjcsv
                     mySWK = mySWK & "," & (Fix(Decimal.Parse(CStr(dbWK1("tb3_J301703"))) * 10000) / 10000).ToString("0.0000") 'J301703
                     mySWK = mySWK & "," & dbWK1("tb3_J301803") 'J301803
                     mySWK = mySWK & "," & dbWK1("tb3_J301903") 'J301903
-                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb3_J301004")), "", If(dbWK1("tb3_J301004") <> "", ControlChars.Quote & dbWK1("tb3_J301004") & ControlChars.Quote, "")) 'J301004
+                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb3_J301004")), "", If(dbWK1("tb3_J301004") <> "", ControlChars.Quote & Replace(dbWK1("tb3_J301004"), ControlChars.Quote, ControlChars.Quote & ControlChars.Quote) & ControlChars.Quote, "")) 'J301004
                     mySWK = mySWK & "," & dbWK1("tb3_J301104") 'J301104
                     mySWK = mySWK & "," & dbWK1("tb3_J301204") 'J301204
                     mySWK = mySWK & "," & dbWK1("tb3_J301304") 'J301304
@@ -1114,7 +1114,7 @@ Partial Public Class FPDCLASSjcsv
                     mySWK = mySWK & "," & (Fix(Decimal.Parse(CStr(dbWK1("tb3_J301704"))) * 10000) / 10000).ToString("0.0000") 'J301704
                     mySWK = mySWK & "," & dbWK1("tb3_J301804") 'J301804
                     mySWK = mySWK & "," & dbWK1("tb3_J301904") 'J301904
-                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb3_J301005")), "", If(dbWK1("tb3_J301005") <> "", ControlChars.Quote & dbWK1("tb3_J301005") & ControlChars.Quote, "")) 'J301005
+                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb3_J301005")), "", If(dbWK1("tb3_J301005") <> "", ControlChars.Quote & Replace(dbWK1("tb3_J301005"), ControlChars.Quote, ControlChars.Quote & ControlChars.Quote) & ControlChars.Quote, "")) 'J301005
                     mySWK = mySWK & "," & dbWK1("tb3_J301105") 'J301105
                     mySWK = mySWK & "," & dbWK1("tb3_J301205") 'J301205
                     mySWK = mySWK & "," & dbWK1("tb3_J301305") 'J301305
@@ -1123,7 +1123,7 @@ Partial Public Class FPDCLASSjcsv
                     mySWK = mySWK & "," & (Fix(Decimal.Parse(CStr(dbWK1("tb3_J301705"))) * 10000) / 10000).ToString("0.0000") 'J301705
                     mySWK = mySWK & "," & dbWK1("tb3_J301805") 'J301805
                     mySWK = mySWK & "," & dbWK1("tb3_J301905") 'J301905
-                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb3_J301006")), "", If(dbWK1("tb3_J301006") <> "", ControlChars.Quote & dbWK1("tb3_J301006") & ControlChars.Quote, "")) 'J301006
+                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb3_J301006")), "", If(dbWK1("tb3_J301006") <> "", ControlChars.Quote & Replace(dbWK1("tb3_J301006"), ControlChars.Quote, ControlChars.Quote & ControlChars.Quote) & ControlChars.Quote, "")) 'J301006
                     mySWK = mySWK & "," & dbWK1("tb3_J301106") 'J301106
                     mySWK = mySWK & "," & dbWK1("tb3_J301206") 'J301206
                     mySWK = mySWK & "," & dbWK1("tb3_J301306") 'J301306
@@ -1132,7 +1132,7 @@ Partial Public Class FPDCLASSjcsv
                     mySWK = mySWK & "," & (Fix(Decimal.Parse(CStr(dbWK1("tb3_J301706"))) * 10000) / 10000).ToString("0.0000") 'J301706
                     mySWK = mySWK & "," & dbWK1("tb3_J301806") 'J301806
                     mySWK = mySWK & "," & dbWK1("tb3_J301906") 'J301906
-                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb3_J301007")), "", If(dbWK1("tb3_J301007") <> "", ControlChars.Quote & dbWK1("tb3_J301007") & ControlChars.Quote, "")) 'J301007
+                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb3_J301007")), "", If(dbWK1("tb3_J301007") <> "", ControlChars.Quote & Replace(dbWK1("tb3_J301007"), ControlChars.Quote, ControlChars.Quote & ControlChars.Quote) & ControlChars.Quote, "")) 'J301007
                     mySWK = mySWK & "," & dbWK1("tb3_J301107") 'J301107
                     mySWK = mySWK & "," & dbWK1("tb3_J301207") 'J301207
                     mySWK = mySWK & "," & dbWK1("tb3_J301307") 'J301307
@@ -1141,7 +1141,7 @@ Partial Public Class FPDCLASSjcsv
                     mySWK = mySWK & "," & (Fix(Decimal.Parse(CStr(dbWK1("tb3_J301707"))) * 10000) / 10000).ToString("0.0000") 'J301707
                     mySWK = mySWK & "," & dbWK1("tb3_J301807") 'J301807
                     mySWK = mySWK & "," & dbWK1("tb3_J301907") 'J301907
-                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb3_J301008")), "", If(dbWK1("tb3_J301008") <> "", ControlChars.Quote & dbWK1("tb3_J301008") & ControlChars.Quote, "")) 'J301008
+                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb3_J301008")), "", If(dbWK1("tb3_J301008") <> "", ControlChars.Quote & Replace(dbWK1("tb3_J301008"), ControlChars.Quote, ControlChars.Quote & ControlChars.Quote) & ControlChars.Quote, "")) 'J301008
                     mySWK = mySWK & "," & dbWK1("tb3_J301108") 'J301108
                     mySWK = mySWK & "," & dbWK1("tb3_J301208") 'J301208
                     mySWK = mySWK & "," & dbWK1("tb3_J301308") 'J301308
@@ -1150,7 +1150,7 @@ Partial Public Class FPDCLASSjcsv
                     mySWK = mySWK & "," & (Fix(Decimal.Parse(CStr(dbWK1("tb3_J301708"))) * 10000) / 10000).ToString("0.0000") 'J301708
                     mySWK = mySWK & "," & dbWK1("tb3_J301808") 'J301808
                     mySWK = mySWK & "," & dbWK1("tb3_J301908") 'J301908
-                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb3_J301009")), "", If(dbWK1("tb3_J301009") <> "", ControlChars.Quote & dbWK1("tb3_J301009") & ControlChars.Quote, "")) 'J301009
+                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb3_J301009")), "", If(dbWK1("tb3_J301009") <> "", ControlChars.Quote & Replace(dbWK1("tb3_J301009"), ControlChars.Quote, ControlChars.Quote & ControlChars.Quote) & ControlChars.Quote, "")) 'J301009
                     mySWK = mySWK & "," & dbWK1("tb3_J301109") 'J301109
                     mySWK = mySWK & "," & dbWK1("tb3_J301209") 'J301209
                     mySWK = mySWK & "," & dbWK1("tb3_J301309") 'J301309
@@ -1171,7 +1171,7 @@ Partial Public Class FPDCLASSjcsv
                     mySWK = mySWK & "," & CStr(Refer2("JISY08KF722", "J3509", "NENDO='" & dbWK1("tb1_NENDO") & "' AND " & "TCD" & "=" & dbWK1("tb1_TCD") & " AND " & "HCD" & "=" & dbWK1("tb1_HCD") & " AND " & "KBN" & "=" & "'" & myKBN & "'")) 'J3509
                     ' tb4 follows the tb3 layout: nine columns per group, item 6 left out, and the
                     ' J40n6 headings skipped to match.
-                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb4_J401001")), "", If(dbWK1("tb4_J401001") <> "", ControlChars.Quote & dbWK1("tb4_J401001") & ControlChars.Quote, "")) 'J401001
+                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb4_J401001")), "", If(dbWK1("tb4_J401001") <> "", ControlChars.Quote & Replace(dbWK1("tb4_J401001"), ControlChars.Quote, ControlChars.Quote & ControlChars.Quote) & ControlChars.Quote, "")) 'J401001
                     mySWK = mySWK & "," & dbWK1("tb4_J401101") 'J401101
                     mySWK = mySWK & "," & dbWK1("tb4_J401201") 'J401201
                     mySWK = mySWK & "," & dbWK1("tb4_J401301") 'J401301
@@ -1182,7 +1182,7 @@ Partial Public Class FPDCLASSjcsv
                     mySWK = mySWK & "," & (Fix(Decimal.Parse(CStr(dbWK1("tb4_J401701"))) * 10000) / 10000).ToString("0.0000") 'J401701
                     mySWK = mySWK & "," & dbWK1("tb4_J401801") 'J401801
                     mySWK = mySWK & "," & dbWK1("tb4_J401901") 'J401901
-                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb4_J401002")), "", If(dbWK1("tb4_J401002") <> "", ControlChars.Quote & dbWK1("tb4_J401002") & ControlChars.Quote, "")) 'J401002
+                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb4_J401002")), "", If(dbWK1("tb4_J401002") <> "", ControlChars.Quote & Replace(dbWK1("tb4_J401002"), ControlChars.Quote, ControlChars.Quote & ControlChars.Quote) & ControlChars.Quote, "")) 'J401002
                     mySWK = mySWK & "," & dbWK1("tb4_J401102") 'J401102
                     mySWK = mySWK & "," & dbWK1("tb4_J401202") 'J401202
                     mySWK = mySWK & "," & dbWK1("tb4_J401302") 'J401302
@@ -1191,7 +1191,7 @@ Partial Public Class FPDCLASSjcsv
                     mySWK = mySWK & "," & (Fix(Decimal.Parse(CStr(dbWK1("tb4_J401702"))) * 10000) / 10000).ToString("0.0000") 'J401702
                     mySWK = mySWK & "," & dbWK1("tb4_J401802") 'J401802
                     mySWK = mySWK & "," & dbWK1("tb4_J401902") 'J401902
-                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb4_J401003")), "", If(dbWK1("tb4_J401003") <> "", ControlChars.Quote & dbWK1("tb4_J401003") & ControlChars.Quote, "")) 'J401003
+                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb4_J401003")), "", If(dbWK1("tb4_J401003") <> "", ControlChars.Quote & Replace(dbWK1("tb4_J401003"), ControlChars.Quote, ControlChars.Quote & ControlChars.Quote) & ControlChars.Quote, "")) 'J401003
                     mySWK = mySWK & "," & dbWK1("tb4_J401103") 'J401103
                     mySWK = mySWK & "," & dbWK1("tb4_J401203") 'J401203
                     mySWK = mySWK & "," & dbWK1("tb4_J401303") 'J401303
@@ -1200,7 +1200,7 @@ Partial Public Class FPDCLASSjcsv
                     mySWK = mySWK & "," & (Fix(Decimal.Parse(CStr(dbWK1("tb4_J401703"))) * 10000) / 10000).ToString("0.0000") 'J401703
                     mySWK = mySWK & "," & dbWK1("tb4_J401803") 'J401803
                     mySWK = mySWK & "," & dbWK1("tb4_J401903") 'J401903
-                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb4_J401004")), "", If(dbWK1("tb4_J401004") <> "", ControlChars.Quote & dbWK1("tb4_J401004") & ControlChars.Quote, "")) 'J401004
+                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb4_J401004")), "", If(dbWK1("tb4_J401004") <> "", ControlChars.Quote & Replace(dbWK1("tb4_J401004"), ControlChars.Quote, ControlChars.Quote & ControlChars.Quote) & ControlChars.Quote, "")) 'J401004
                     mySWK = mySWK & "," & dbWK1("tb4_J401104") 'J401104
                     mySWK = mySWK & "," & dbWK1("tb4_J401204") 'J401204
                     mySWK = mySWK & "," & dbWK1("tb4_J401304") 'J401304
@@ -1209,7 +1209,7 @@ Partial Public Class FPDCLASSjcsv
                     mySWK = mySWK & "," & (Fix(Decimal.Parse(CStr(dbWK1("tb4_J401704"))) * 10000) / 10000).ToString("0.0000") 'J401704
                     mySWK = mySWK & "," & dbWK1("tb4_J401804") 'J401804
                     mySWK = mySWK & "," & dbWK1("tb4_J401904") 'J401904
-                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb4_J401005")), "", If(dbWK1("tb4_J401005") <> "", ControlChars.Quote & dbWK1("tb4_J401005") & ControlChars.Quote, "")) 'J401005
+                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb4_J401005")), "", If(dbWK1("tb4_J401005") <> "", ControlChars.Quote & Replace(dbWK1("tb4_J401005"), ControlChars.Quote, ControlChars.Quote & ControlChars.Quote) & ControlChars.Quote, "")) 'J401005
                     mySWK = mySWK & "," & dbWK1("tb4_J401105") 'J401105
                     mySWK = mySWK & "," & dbWK1("tb4_J401205") 'J401205
                     mySWK = mySWK & "," & dbWK1("tb4_J401305") 'J401305
@@ -1218,7 +1218,7 @@ Partial Public Class FPDCLASSjcsv
                     mySWK = mySWK & "," & (Fix(Decimal.Parse(CStr(dbWK1("tb4_J401705"))) * 10000) / 10000).ToString("0.0000") 'J401705
                     mySWK = mySWK & "," & dbWK1("tb4_J401805") 'J401805
                     mySWK = mySWK & "," & dbWK1("tb4_J401905") 'J401905
-                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb4_J401006")), "", If(dbWK1("tb4_J401006") <> "", ControlChars.Quote & dbWK1("tb4_J401006") & ControlChars.Quote, "")) 'J401006
+                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb4_J401006")), "", If(dbWK1("tb4_J401006") <> "", ControlChars.Quote & Replace(dbWK1("tb4_J401006"), ControlChars.Quote, ControlChars.Quote & ControlChars.Quote) & ControlChars.Quote, "")) 'J401006
                     mySWK = mySWK & "," & dbWK1("tb4_J401106") 'J401106
                     mySWK = mySWK & "," & dbWK1("tb4_J401206") 'J401206
                     mySWK = mySWK & "," & dbWK1("tb4_J401306") 'J401306
@@ -1227,7 +1227,7 @@ Partial Public Class FPDCLASSjcsv
                     mySWK = mySWK & "," & (Fix(Decimal.Parse(CStr(dbWK1("tb4_J401706"))) * 10000) / 10000).ToString("0.0000") 'J401706
                     mySWK = mySWK & "," & dbWK1("tb4_J401806") 'J401806
                     mySWK = mySWK & "," & dbWK1("tb4_J401906") 'J401906
-                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb4_J401007")), "", If(dbWK1("tb4_J401007") <> "", ControlChars.Quote & dbWK1("tb4_J401007") & ControlChars.Quote, "")) 'J401007
+                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb4_J401007")), "", If(dbWK1("tb4_J401007") <> "", ControlChars.Quote & Replace(dbWK1("tb4_J401007"), ControlChars.Quote, ControlChars.Quote & ControlChars.Quote) & ControlChars.Quote, "")) 'J401007
                     mySWK = mySWK & "," & dbWK1("tb4_J401107") 'J401107
                     mySWK = mySWK & "," & dbWK1("tb4_J401207") 'J401207
                     mySWK = mySWK & "," & dbWK1("tb4_J401307") 'J401307
@@ -1236,7 +1236,7 @@ Partial Public Class FPDCLASSjcsv
                     mySWK = mySWK & "," & (Fix(Decimal.Parse(CStr(dbWK1("tb4_J401707"))) * 10000) / 10000).ToString("0.0000") 'J401707
                     mySWK = mySWK & "," & dbWK1("tb4_J401807") 'J401807
                     mySWK = mySWK & "," & dbWK1("tb4_J401907") 'J401907
-                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb4_J401008")), "", If(dbWK1("tb4_J401008") <> "", ControlChars.Quote & dbWK1("tb4_J401008") & ControlChars.Quote, "")) 'J401008
+                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb4_J401008")), "", If(dbWK1("tb4_J401008") <> "", ControlChars.Quote & Replace(dbWK1("tb4_J401008"), ControlChars.Quote, ControlChars.Quote & ControlChars.Quote) & ControlChars.Quote, "")) 'J401008
                     mySWK = mySWK & "," & dbWK1("tb4_J401108") 'J401108
                     mySWK = mySWK & "," & dbWK1("tb4_J401208") 'J401208
                     mySWK = mySWK & "," & dbWK1("tb4_J401308") 'J401308
@@ -1245,7 +1245,7 @@ Partial Public Class FPDCLASSjcsv
                     mySWK = mySWK & "," & (Fix(Decimal.Parse(CStr(dbWK1("tb4_J401708"))) * 10000) / 10000).ToString("0.0000") 'J401708
                     mySWK = mySWK & "," & dbWK1("tb4_J401808") 'J401808
                     mySWK = mySWK & "," & dbWK1("tb4_J401908") 'J401908
-                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb4_J401009")), "", If(dbWK1("tb4_J401009") <> "", ControlChars.Quote & dbWK1("tb4_J401009") & ControlChars.Quote, "")) 'J401009
+                    mySWK = mySWK & "," & If(IsDBNull(dbWK1("tb4_J401009")), "", If(dbWK1("tb4_J401009") <> "", ControlChars.Quote & Replace(dbWK1("tb4_J401009"), ControlChars.Quote, ControlChars.Quote & ControlChars.Quote) & ControlChars.Quote, "")) 'J401009
                     mySWK = mySWK & "," & dbWK1("tb4_J401109") 'J401109
                     mySWK = mySWK & "," & dbWK1("tb4_J401209") 'J401209
                     mySWK = mySWK & "," & dbWK1("tb4_J401309") 'J401309

@@ -332,8 +332,8 @@ Partial Public Class FPDCLASSjcsv
                         ' so the value never needs a fourth digit.
                         MyValue = MyValue & "," & Val(MyRed.Item("tb1_HCD")).ToString("000")                   '保険者番号
                         ' An empty name is written as an empty field with no quotes. Any other
-                        ' name is wrapped in double quotes exactly as Refer returns it.
-                        MyValue = MyValue & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & MyRed.Item("tb1_TCD") & " AND " & "HCD" & "=" & MyRed.Item("tb1_HCD")) = "", "", """" & Refer("保険者マスタ", "HNM", "TCD=" & MyRed.Item("tb1_TCD") & " AND " & "HCD" & "=" & MyRed.Item("tb1_HCD")) & """")  '保険者名
+                        ' name is wrapped in double quotes, with any quote inside it doubled.
+                        MyValue = MyValue & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & MyRed.Item("tb1_TCD") & " AND " & "HCD" & "=" & MyRed.Item("tb1_HCD")) = "", "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & MyRed.Item("tb1_TCD") & " AND " & "HCD" & "=" & MyRed.Item("tb1_HCD")), """", """""") & """")  '保険者名
                         ' Truncates toward zero at eight decimals instead of rounding, then pads
                         ' to exactly eight places. For example, 0.123456789 times 100000000 is
                         ' 12345678.9, Fix gives 12345678, and the output is 0.12345678; 0.5 is

@@ -331,7 +331,7 @@ Partial Public Class FPDCLASSjcsv
 
                     ' The name is quoted only when 保険者マスタ returns one. Otherwise the field stays
                     ' empty, so the column count does not change.
-                    w出力データ = w出力データ & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & MyData!tb1_TCD & " AND " & "HCD" & "=" & MyData!tb1_HCD) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & MyData!tb1_TCD & " AND " & "HCD" & "=" & MyData!tb1_HCD) & """", "")
+                    w出力データ = w出力データ & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & MyData!tb1_TCD & " AND " & "HCD" & "=" & MyData!tb1_HCD) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & MyData!tb1_TCD & " AND " & "HCD" & "=" & MyData!tb1_HCD), """", """""") & """", "")
                     ' Fix truncates toward zero at eight decimals rather than rounding.
                     ' 1.234567899 becomes 1.23456789 and -0.123456789 becomes -0.12345678. The
                     ' format then pads to exactly eight places, so 2 becomes 2.00000000. A NULL

@@ -814,8 +814,8 @@ Partial Public Class FPDCLASSjcsv
                     ' to test for empty and once to get the value. An empty name gives an empty
                     ' unquoted field.
                     strLine += "," & If(Refer("保険者マスタ", "HNM", "TCD=" & reader("tb1_TCD") & " AND " & "HCD" &
-                            "=" & reader("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & reader("tb1_TCD") & " AND " & "HCD" &
-                            "=" & reader("tb1_HCD")) & """", "") '保険者名
+                            "=" & reader("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & reader("tb1_TCD") & " AND " & "HCD" &
+                            "=" & reader("tb1_HCD")), """", """""") & """", "") '保険者名
 
                     ' J0151 is truncated toward zero to eight decimals. Example: 0.123456789
                     ' becomes 12345678.9, Fix gives 12345678, and the output is "0.12345678". The
@@ -827,7 +827,7 @@ Partial Public Class FPDCLASSjcsv
                     ' non-empty. NULL and empty both give an empty unquoted field. If() evaluates
                     ' only the chosen branch, so the <> "" comparison runs only for non-NULL
                     ' values. The IsDBNull test must stay outermost.
-                    strLine += "," & If(IsDBNull(reader("tb1_J101001")), "", If(reader("tb1_J101001") <> "", """" & reader("tb1_J101001") & """", "")) 'J1010
+                    strLine += "," & If(IsDBNull(reader("tb1_J101001")), "", If(reader("tb1_J101001") <> "", """" & Replace(reader("tb1_J101001"), """", """""") & """", "")) 'J1010
                     ' Plain values are written as the reader returns them, with no quoting or
                     ' format. VB's & operator treats DBNull as an empty string, so a NULL here
                     ' gives an empty field, not an error.
@@ -846,7 +846,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine += "," & (Fix(Decimal.Parse(reader("tb1_J101701")) * 10000) / 10000).ToString("0.0000") 'J1017
                     strLine += "," & reader("tb1_J101801") 'J1018
                     strLine += "," & reader("tb1_J101901") 'J1019
-                    strLine += "," & If(IsDBNull(reader("tb1_J101002")), "", If(reader("tb1_J101002") <> "", """" & reader("tb1_J101002") & """", "")) 'J1020
+                    strLine += "," & If(IsDBNull(reader("tb1_J101002")), "", If(reader("tb1_J101002") <> "", """" & Replace(reader("tb1_J101002"), """", """""") & """", "")) 'J1020
                     strLine += "," & reader("tb1_J101102") 'J1021
                     strLine += "," & reader("tb1_J101202") 'J1022
                     strLine += "," & reader("tb1_J101302") 'J1023
@@ -856,7 +856,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine += "," & (Fix(Decimal.Parse(reader("tb1_J101702")) * 10000) / 10000).ToString("0.0000") 'J1027
                     strLine += "," & reader("tb1_J101802") 'J1028
                     strLine += "," & reader("tb1_J101902") 'J1029
-                    strLine += "," & If(IsDBNull(reader("tb1_J101003")), "", If(reader("tb1_J101003") <> "", """" & reader("tb1_J101003") & """", "")) 'J1030
+                    strLine += "," & If(IsDBNull(reader("tb1_J101003")), "", If(reader("tb1_J101003") <> "", """" & Replace(reader("tb1_J101003"), """", """""") & """", "")) 'J1030
                     strLine += "," & reader("tb1_J101103") 'J1031
                     strLine += "," & reader("tb1_J101203") 'J1032
                     strLine += "," & reader("tb1_J101303") 'J1033
@@ -866,7 +866,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine += "," & (Fix(Decimal.Parse(reader("tb1_J101703")) * 10000) / 10000).ToString("0.0000") 'J1037
                     strLine += "," & reader("tb1_J101803") 'J1038
                     strLine += "," & reader("tb1_J101903") 'J1039
-                    strLine += "," & If(IsDBNull(reader("tb1_J101004")), "", If(reader("tb1_J101004") <> "", """" & reader("tb1_J101004") & """", "")) 'J1040
+                    strLine += "," & If(IsDBNull(reader("tb1_J101004")), "", If(reader("tb1_J101004") <> "", """" & Replace(reader("tb1_J101004"), """", """""") & """", "")) 'J1040
                     strLine += "," & reader("tb1_J101104") 'J1041
                     strLine += "," & reader("tb1_J101204") 'J1042
                     strLine += "," & reader("tb1_J101304") 'J1043
@@ -876,7 +876,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine += "," & (Fix(Decimal.Parse(reader("tb1_J101704")) * 10000) / 10000).ToString("0.0000") 'J1047
                     strLine += "," & reader("tb1_J101804") 'J1048
                     strLine += "," & reader("tb1_J101904") 'J1049
-                    strLine += "," & If(IsDBNull(reader("tb1_J101005")), "", If(reader("tb1_J101005") <> "", """" & reader("tb1_J101005") & """", "")) 'J1050
+                    strLine += "," & If(IsDBNull(reader("tb1_J101005")), "", If(reader("tb1_J101005") <> "", """" & Replace(reader("tb1_J101005"), """", """""") & """", "")) 'J1050
                     strLine += "," & reader("tb1_J101105") 'J1051
                     strLine += "," & reader("tb1_J101205") 'J1052
                     strLine += "," & reader("tb1_J101305") 'J1053
@@ -886,7 +886,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine += "," & (Fix(Decimal.Parse(reader("tb1_J101705")) * 10000) / 10000).ToString("0.0000") 'J1057
                     strLine += "," & reader("tb1_J101805") 'J1058
                     strLine += "," & reader("tb1_J101905") 'J1059
-                    strLine += "," & If(IsDBNull(reader("tb1_J101006")), "", If(reader("tb1_J101006") <> "", """" & reader("tb1_J101006") & """", "")) 'J1060
+                    strLine += "," & If(IsDBNull(reader("tb1_J101006")), "", If(reader("tb1_J101006") <> "", """" & Replace(reader("tb1_J101006"), """", """""") & """", "")) 'J1060
                     strLine += "," & reader("tb1_J101106") 'J1061
                     strLine += "," & reader("tb1_J101206") 'J1062
                     strLine += "," & reader("tb1_J101306") 'J1063
@@ -896,7 +896,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine += "," & (Fix(Decimal.Parse(reader("tb1_J101706")) * 10000) / 10000).ToString("0.0000") 'J1067
                     strLine += "," & reader("tb1_J101806") 'J1068
                     strLine += "," & reader("tb1_J101906") 'J1069
-                    strLine += "," & If(IsDBNull(reader("tb1_J101007")), "", If(reader("tb1_J101007") <> "", """" & reader("tb1_J101007") & """", "")) 'J1070
+                    strLine += "," & If(IsDBNull(reader("tb1_J101007")), "", If(reader("tb1_J101007") <> "", """" & Replace(reader("tb1_J101007"), """", """""") & """", "")) 'J1070
                     strLine += "," & reader("tb1_J101107") 'J1071
                     strLine += "," & reader("tb1_J101207") 'J1072
                     strLine += "," & reader("tb1_J101307") 'J1073
@@ -906,7 +906,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine += "," & (Fix(Decimal.Parse(reader("tb1_J101707")) * 10000) / 10000).ToString("0.0000") 'J1077
                     strLine += "," & reader("tb1_J101807") 'J1078
                     strLine += "," & reader("tb1_J101907") 'J1079
-                    strLine += "," & If(IsDBNull(reader("tb1_J101008")), "", If(reader("tb1_J101008") <> "", """" & reader("tb1_J101008") & """", "")) 'J1080
+                    strLine += "," & If(IsDBNull(reader("tb1_J101008")), "", If(reader("tb1_J101008") <> "", """" & Replace(reader("tb1_J101008"), """", """""") & """", "")) 'J1080
                     strLine += "," & reader("tb1_J101108") 'J1081
                     strLine += "," & reader("tb1_J101208") 'J1082
                     strLine += "," & reader("tb1_J101308") 'J1083
@@ -916,7 +916,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine += "," & (Fix(Decimal.Parse(reader("tb1_J101708")) * 10000) / 10000).ToString("0.0000") 'J1087
                     strLine += "," & reader("tb1_J101808") 'J1088
                     strLine += "," & reader("tb1_J101908") 'J1089
-                    strLine += "," & If(IsDBNull(reader("tb1_J101009")), "", If(reader("tb1_J101009") <> "", """" & reader("tb1_J101009") & """", "")) 'J1090
+                    strLine += "," & If(IsDBNull(reader("tb1_J101009")), "", If(reader("tb1_J101009") <> "", """" & Replace(reader("tb1_J101009"), """", """""") & """", "")) 'J1090
                     strLine += "," & reader("tb1_J101109") 'J1091
                     strLine += "," & reader("tb1_J101209") 'J1092
                     strLine += "," & reader("tb1_J101309") 'J1093
@@ -943,7 +943,7 @@ Partial Public Class FPDCLASSjcsv
                     ' The table-2 block follows the same per-group pattern as table 1. Item 0 is
                     ' quoted text, item 7 is truncated to four decimals, and the rest are raw.
                     ' Eight supplementary values come last.
-                    strLine += "," & If(IsDBNull(reader("tb2_J201001")), "", If(reader("tb2_J201001") <> "", """" & reader("tb2_J201001") & """", "")) 'J2010
+                    strLine += "," & If(IsDBNull(reader("tb2_J201001")), "", If(reader("tb2_J201001") <> "", """" & Replace(reader("tb2_J201001"), """", """""") & """", "")) 'J2010
                     strLine += "," & reader("tb2_J201101") 'J2011
                     strLine += "," & reader("tb2_J201201") 'J2012
                     strLine += "," & reader("tb2_J201301") 'J2013
@@ -953,7 +953,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine += "," & (Fix(Decimal.Parse(reader("tb2_J201701")) * 10000) / 10000).ToString("0.0000") 'J2017
                     strLine += "," & reader("tb2_J201801") 'J2018
                     strLine += "," & reader("tb2_J201901") 'J2019
-                    strLine += "," & If(IsDBNull(reader("tb2_J201002")), "", If(reader("tb2_J201002") <> "", """" & reader("tb2_J201002") & """", "")) 'J2020
+                    strLine += "," & If(IsDBNull(reader("tb2_J201002")), "", If(reader("tb2_J201002") <> "", """" & Replace(reader("tb2_J201002"), """", """""") & """", "")) 'J2020
                     strLine += "," & reader("tb2_J201102") 'J2021
                     strLine += "," & reader("tb2_J201202") 'J2022
                     strLine += "," & reader("tb2_J201302") 'J2023
@@ -963,7 +963,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine += "," & (Fix(Decimal.Parse(reader("tb2_J201702")) * 10000) / 10000).ToString("0.0000") 'J2027
                     strLine += "," & reader("tb2_J201802") 'J2028
                     strLine += "," & reader("tb2_J201902") 'J2029
-                    strLine += "," & If(IsDBNull(reader("tb2_J201003")), "", If(reader("tb2_J201003") <> "", """" & reader("tb2_J201003") & """", "")) 'J2030
+                    strLine += "," & If(IsDBNull(reader("tb2_J201003")), "", If(reader("tb2_J201003") <> "", """" & Replace(reader("tb2_J201003"), """", """""") & """", "")) 'J2030
                     strLine += "," & reader("tb2_J201103") 'J2031
                     strLine += "," & reader("tb2_J201203") 'J2032
                     strLine += "," & reader("tb2_J201303") 'J2033
@@ -973,7 +973,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine += "," & (Fix(Decimal.Parse(reader("tb2_J201703")) * 10000) / 10000).ToString("0.0000") 'J2037
                     strLine += "," & reader("tb2_J201803") 'J2038
                     strLine += "," & reader("tb2_J201903") 'J2039
-                    strLine += "," & If(IsDBNull(reader("tb2_J201004")), "", If(reader("tb2_J201004") <> "", """" & reader("tb2_J201004") & """", "")) 'J2040
+                    strLine += "," & If(IsDBNull(reader("tb2_J201004")), "", If(reader("tb2_J201004") <> "", """" & Replace(reader("tb2_J201004"), """", """""") & """", "")) 'J2040
                     strLine += "," & reader("tb2_J201104") 'J2041
                     strLine += "," & reader("tb2_J201204") 'J2042
                     strLine += "," & reader("tb2_J201304") 'J2043
@@ -983,7 +983,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine += "," & (Fix(Decimal.Parse(reader("tb2_J201704")) * 10000) / 10000).ToString("0.0000") 'J2047
                     strLine += "," & reader("tb2_J201804") 'J2048
                     strLine += "," & reader("tb2_J201904") 'J2049
-                    strLine += "," & If(IsDBNull(reader("tb2_J201005")), "", If(reader("tb2_J201005") <> "", """" & reader("tb2_J201005") & """", "")) 'J2050
+                    strLine += "," & If(IsDBNull(reader("tb2_J201005")), "", If(reader("tb2_J201005") <> "", """" & Replace(reader("tb2_J201005"), """", """""") & """", "")) 'J2050
                     strLine += "," & reader("tb2_J201105") 'J2051
                     strLine += "," & reader("tb2_J201205") 'J2052
                     strLine += "," & reader("tb2_J201305") 'J2053
@@ -993,7 +993,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine += "," & (Fix(Decimal.Parse(reader("tb2_J201705")) * 10000) / 10000).ToString("0.0000") 'J2057
                     strLine += "," & reader("tb2_J201805") 'J2058
                     strLine += "," & reader("tb2_J201905") 'J2059
-                    strLine += "," & If(IsDBNull(reader("tb2_J201006")), "", If(reader("tb2_J201006") <> "", """" & reader("tb2_J201006") & """", "")) 'J2060
+                    strLine += "," & If(IsDBNull(reader("tb2_J201006")), "", If(reader("tb2_J201006") <> "", """" & Replace(reader("tb2_J201006"), """", """""") & """", "")) 'J2060
                     strLine += "," & reader("tb2_J201106") 'J2061
                     strLine += "," & reader("tb2_J201206") 'J2062
                     strLine += "," & reader("tb2_J201306") 'J2063
@@ -1003,7 +1003,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine += "," & (Fix(Decimal.Parse(reader("tb2_J201706")) * 10000) / 10000).ToString("0.0000") 'J2067
                     strLine += "," & reader("tb2_J201806") 'J2068
                     strLine += "," & reader("tb2_J201906") 'J2069
-                    strLine += "," & If(IsDBNull(reader("tb2_J201007")), "", If(reader("tb2_J201007") <> "", """" & reader("tb2_J201007") & """", "")) 'J2070
+                    strLine += "," & If(IsDBNull(reader("tb2_J201007")), "", If(reader("tb2_J201007") <> "", """" & Replace(reader("tb2_J201007"), """", """""") & """", "")) 'J2070
                     strLine += "," & reader("tb2_J201107") 'J2071
                     strLine += "," & reader("tb2_J201207") 'J2072
                     strLine += "," & reader("tb2_J201307") 'J2073
@@ -1013,7 +1013,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine += "," & (Fix(Decimal.Parse(reader("tb2_J201707")) * 10000) / 10000).ToString("0.0000") 'J2077
                     strLine += "," & reader("tb2_J201807") 'J2078
                     strLine += "," & reader("tb2_J201907") 'J2079
-                    strLine += "," & If(IsDBNull(reader("tb2_J201008")), "", If(reader("tb2_J201008") <> "", """" & reader("tb2_J201008") & """", "")) 'J2080
+                    strLine += "," & If(IsDBNull(reader("tb2_J201008")), "", If(reader("tb2_J201008") <> "", """" & Replace(reader("tb2_J201008"), """", """""") & """", "")) 'J2080
                     strLine += "," & reader("tb2_J201108") 'J2081
                     strLine += "," & reader("tb2_J201208") 'J2082
                     strLine += "," & reader("tb2_J201308") 'J2083
@@ -1023,7 +1023,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine += "," & (Fix(Decimal.Parse(reader("tb2_J201708")) * 10000) / 10000).ToString("0.0000") 'J2087
                     strLine += "," & reader("tb2_J201808") 'J2088
                     strLine += "," & reader("tb2_J201908") 'J2089
-                    strLine += "," & If(IsDBNull(reader("tb2_J201009")), "", If(reader("tb2_J201009") <> "", """" & reader("tb2_J201009") & """", "")) 'J2090
+                    strLine += "," & If(IsDBNull(reader("tb2_J201009")), "", If(reader("tb2_J201009") <> "", """" & Replace(reader("tb2_J201009"), """", """""") & """", "")) 'J2090
                     strLine += "," & reader("tb2_J201109") 'J2091
                     strLine += "," & reader("tb2_J201209") 'J2092
                     strLine += "," & reader("tb2_J201309") 'J2093
@@ -1044,7 +1044,7 @@ Partial Public Class FPDCLASSjcsv
 
                     ' The table-3 block has no item 6, so each group goes straight from item 5 to
                     ' the truncated item-7 ratio.
-                    strLine += "," & If(IsDBNull(reader("tb3_J301001")), "", If(reader("tb3_J301001") <> "", """" & reader("tb3_J301001") & """", "")) 'J3010
+                    strLine += "," & If(IsDBNull(reader("tb3_J301001")), "", If(reader("tb3_J301001") <> "", """" & Replace(reader("tb3_J301001"), """", """""") & """", "")) 'J3010
                     strLine += "," & reader("tb3_J301101") 'J3011
                     strLine += "," & reader("tb3_J301201") 'J3012
                     strLine += "," & reader("tb3_J301301") 'J3013
@@ -1055,7 +1055,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine += "," & (Fix(Decimal.Parse(reader("tb3_J301701")) * 10000) / 10000).ToString("0.0000") 'J3017
                     strLine += "," & reader("tb3_J301801") 'J3018
                     strLine += "," & reader("tb3_J301901") 'J3019
-                    strLine += "," & If(IsDBNull(reader("tb3_J301002")), "", If(reader("tb3_J301002") <> "", """" & reader("tb3_J301002") & """", "")) 'J3020
+                    strLine += "," & If(IsDBNull(reader("tb3_J301002")), "", If(reader("tb3_J301002") <> "", """" & Replace(reader("tb3_J301002"), """", """""") & """", "")) 'J3020
                     strLine += "," & reader("tb3_J301102") 'J3021
                     strLine += "," & reader("tb3_J301202") 'J3022
                     strLine += "," & reader("tb3_J301302") 'J3023
@@ -1064,7 +1064,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine += "," & (Fix(Decimal.Parse(reader("tb3_J301702")) * 10000) / 10000).ToString("0.0000") 'J3027
                     strLine += "," & reader("tb3_J301802") 'J3028
                     strLine += "," & reader("tb3_J301902") 'J3029
-                    strLine += "," & If(IsDBNull(reader("tb3_J301003")), "", If(reader("tb3_J301003") <> "", """" & reader("tb3_J301003") & """", "")) 'J3030
+                    strLine += "," & If(IsDBNull(reader("tb3_J301003")), "", If(reader("tb3_J301003") <> "", """" & Replace(reader("tb3_J301003"), """", """""") & """", "")) 'J3030
                     strLine += "," & reader("tb3_J301103") 'J3031
                     strLine += "," & reader("tb3_J301203") 'J3032
                     strLine += "," & reader("tb3_J301303") 'J3033
@@ -1073,7 +1073,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine += "," & (Fix(Decimal.Parse(reader("tb3_J301703")) * 10000) / 10000).ToString("0.0000") 'J3037
                     strLine += "," & reader("tb3_J301803") 'J3038
                     strLine += "," & reader("tb3_J301903") 'J3039
-                    strLine += "," & If(IsDBNull(reader("tb3_J301004")), "", If(reader("tb3_J301004") <> "", """" & reader("tb3_J301004") & """", "")) 'J3040
+                    strLine += "," & If(IsDBNull(reader("tb3_J301004")), "", If(reader("tb3_J301004") <> "", """" & Replace(reader("tb3_J301004"), """", """""") & """", "")) 'J3040
                     strLine += "," & reader("tb3_J301104") 'J3041
                     strLine += "," & reader("tb3_J301204") 'J3042
                     strLine += "," & reader("tb3_J301304") 'J3043
@@ -1082,7 +1082,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine += "," & (Fix(Decimal.Parse(reader("tb3_J301704")) * 10000) / 10000).ToString("0.0000") 'J3047
                     strLine += "," & reader("tb3_J301804") 'J3048
                     strLine += "," & reader("tb3_J301904") 'J3049
-                    strLine += "," & If(IsDBNull(reader("tb3_J301005")), "", If(reader("tb3_J301005") <> "", """" & reader("tb3_J301005") & """", "")) 'J3050
+                    strLine += "," & If(IsDBNull(reader("tb3_J301005")), "", If(reader("tb3_J301005") <> "", """" & Replace(reader("tb3_J301005"), """", """""") & """", "")) 'J3050
                     strLine += "," & reader("tb3_J301105") 'J3051
                     strLine += "," & reader("tb3_J301205") 'J3052
                     strLine += "," & reader("tb3_J301305") 'J3053
@@ -1091,7 +1091,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine += "," & (Fix(Decimal.Parse(reader("tb3_J301705")) * 10000) / 10000).ToString("0.0000") 'J3057
                     strLine += "," & reader("tb3_J301805") 'J3058
                     strLine += "," & reader("tb3_J301905") 'J3059
-                    strLine += "," & If(IsDBNull(reader("tb3_J301006")), "", If(reader("tb3_J301006") <> "", """" & reader("tb3_J301006") & """", "")) 'J3060
+                    strLine += "," & If(IsDBNull(reader("tb3_J301006")), "", If(reader("tb3_J301006") <> "", """" & Replace(reader("tb3_J301006"), """", """""") & """", "")) 'J3060
                     strLine += "," & reader("tb3_J301106") 'J3061
                     strLine += "," & reader("tb3_J301206") 'J3062
                     strLine += "," & reader("tb3_J301306") 'J3063
@@ -1100,7 +1100,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine += "," & (Fix(Decimal.Parse(reader("tb3_J301706")) * 10000) / 10000).ToString("0.0000") 'J3067
                     strLine += "," & reader("tb3_J301806") 'J3068
                     strLine += "," & reader("tb3_J301906") 'J3069
-                    strLine += "," & If(IsDBNull(reader("tb3_J301007")), "", If(reader("tb3_J301007") <> "", """" & reader("tb3_J301007") & """", "")) 'J3070
+                    strLine += "," & If(IsDBNull(reader("tb3_J301007")), "", If(reader("tb3_J301007") <> "", """" & Replace(reader("tb3_J301007"), """", """""") & """", "")) 'J3070
                     strLine += "," & reader("tb3_J301107") 'J3071
                     strLine += "," & reader("tb3_J301207") 'J3072
                     strLine += "," & reader("tb3_J301307") 'J3073
@@ -1109,7 +1109,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine += "," & (Fix(Decimal.Parse(reader("tb3_J301707")) * 10000) / 10000).ToString("0.0000") 'J3077
                     strLine += "," & reader("tb3_J301807") 'J3078
                     strLine += "," & reader("tb3_J301907") 'J3079
-                    strLine += "," & If(IsDBNull(reader("tb3_J301008")), "", If(reader("tb3_J301008") <> "", """" & reader("tb3_J301008") & """", "")) 'J3080
+                    strLine += "," & If(IsDBNull(reader("tb3_J301008")), "", If(reader("tb3_J301008") <> "", """" & Replace(reader("tb3_J301008"), """", """""") & """", "")) 'J3080
                     strLine += "," & reader("tb3_J301108") 'J3081
                     strLine += "," & reader("tb3_J301208") 'J3082
                     strLine += "," & reader("tb3_J301308") 'J3083
@@ -1118,7 +1118,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine += "," & (Fix(Decimal.Parse(reader("tb3_J301708")) * 10000) / 10000).ToString("0.0000") 'J3087
                     strLine += "," & reader("tb3_J301808") 'J3088
                     strLine += "," & reader("tb3_J301908") 'J3089
-                    strLine += "," & If(IsDBNull(reader("tb3_J301009")), "", If(reader("tb3_J301009") <> "", """" & reader("tb3_J301009") & """", "")) 'J3090
+                    strLine += "," & If(IsDBNull(reader("tb3_J301009")), "", If(reader("tb3_J301009") <> "", """" & Replace(reader("tb3_J301009"), """", """""") & """", "")) 'J3090
                     strLine += "," & reader("tb3_J301109") 'J3091
                     strLine += "," & reader("tb3_J301209") 'J3092
                     strLine += "," & reader("tb3_J301309") 'J3093
@@ -1137,7 +1137,7 @@ Partial Public Class FPDCLASSjcsv
 
                     ' The table-4 block mirrors table 3: nine fields per group, then seven
                     ' supplementary values.
-                    strLine += "," & If(IsDBNull(reader("tb4_J401001")), "", If(reader("tb4_J401001") <> "", """" & reader("tb4_J401001") & """", "")) 'J4010
+                    strLine += "," & If(IsDBNull(reader("tb4_J401001")), "", If(reader("tb4_J401001") <> "", """" & Replace(reader("tb4_J401001"), """", """""") & """", "")) 'J4010
                     strLine += "," & reader("tb4_J401101") 'J4011
                     strLine += "," & reader("tb4_J401201") 'J4012
                     strLine += "," & reader("tb4_J401301") 'J4013
@@ -1146,7 +1146,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine += "," & (Fix(Decimal.Parse(reader("tb4_J401701")) * 10000) / 10000).ToString("0.0000") 'J4017
                     strLine += "," & reader("tb4_J401801") 'J4018
                     strLine += "," & reader("tb4_J401901") 'J4019
-                    strLine += "," & If(IsDBNull(reader("tb4_J401002")), "", If(reader("tb4_J401002") <> "", """" & reader("tb4_J401002") & """", "")) 'J4020
+                    strLine += "," & If(IsDBNull(reader("tb4_J401002")), "", If(reader("tb4_J401002") <> "", """" & Replace(reader("tb4_J401002"), """", """""") & """", "")) 'J4020
                     strLine += "," & reader("tb4_J401102") 'J4021
                     strLine += "," & reader("tb4_J401202") 'J4022
                     strLine += "," & reader("tb4_J401302") 'J4023
@@ -1155,7 +1155,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine += "," & (Fix(Decimal.Parse(reader("tb4_J401702")) * 10000) / 10000).ToString("0.0000") 'J4027
                     strLine += "," & reader("tb4_J401802") 'J4028
                     strLine += "," & reader("tb4_J401902") 'J4029
-                    strLine += "," & If(IsDBNull(reader("tb4_J401003")), "", If(reader("tb4_J401003") <> "", """" & reader("tb4_J401003") & """", "")) 'J4030
+                    strLine += "," & If(IsDBNull(reader("tb4_J401003")), "", If(reader("tb4_J401003") <> "", """" & Replace(reader("tb4_J401003"), """", """""") & """", "")) 'J4030
                     strLine += "," & reader("tb4_J401103") 'J4031
                     strLine += "," & reader("tb4_J401203") 'J4032
                     strLine += "," & reader("tb4_J401303") 'J4033
@@ -1164,7 +1164,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine += "," & (Fix(Decimal.Parse(reader("tb4_J401703")) * 10000) / 10000).ToString("0.0000") 'J4037
                     strLine += "," & reader("tb4_J401803") 'J4038
                     strLine += "," & reader("tb4_J401903") 'J4039
-                    strLine += "," & If(IsDBNull(reader("tb4_J401004")), "", If(reader("tb4_J401004") <> "", """" & reader("tb4_J401004") & """", "")) 'J4040
+                    strLine += "," & If(IsDBNull(reader("tb4_J401004")), "", If(reader("tb4_J401004") <> "", """" & Replace(reader("tb4_J401004"), """", """""") & """", "")) 'J4040
                     strLine += "," & reader("tb4_J401104") 'J4041
                     strLine += "," & reader("tb4_J401204") 'J4042
                     strLine += "," & reader("tb4_J401304") 'J4043
@@ -1173,7 +1173,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine += "," & (Fix(Decimal.Parse(reader("tb4_J401704")) * 10000) / 10000).ToString("0.0000") 'J4047
                     strLine += "," & reader("tb4_J401804") 'J4048
                     strLine += "," & reader("tb4_J401904") 'J4049
-                    strLine += "," & If(IsDBNull(reader("tb4_J401005")), "", If(reader("tb4_J401005") <> "", """" & reader("tb4_J401005") & """", "")) 'J4050
+                    strLine += "," & If(IsDBNull(reader("tb4_J401005")), "", If(reader("tb4_J401005") <> "", """" & Replace(reader("tb4_J401005"), """", """""") & """", "")) 'J4050
                     strLine += "," & reader("tb4_J401105") 'J4051
                     strLine += "," & reader("tb4_J401205") 'J4052
                     strLine += "," & reader("tb4_J401305") 'J4053
@@ -1182,7 +1182,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine += "," & (Fix(Decimal.Parse(reader("tb4_J401705")) * 10000) / 10000).ToString("0.0000") 'J4057
                     strLine += "," & reader("tb4_J401805") 'J4058
                     strLine += "," & reader("tb4_J401905") 'J4059
-                    strLine += "," & If(IsDBNull(reader("tb4_J401006")), "", If(reader("tb4_J401006") <> "", """" & reader("tb4_J401006") & """", "")) 'J4060
+                    strLine += "," & If(IsDBNull(reader("tb4_J401006")), "", If(reader("tb4_J401006") <> "", """" & Replace(reader("tb4_J401006"), """", """""") & """", "")) 'J4060
                     strLine += "," & reader("tb4_J401106") 'J4061
                     strLine += "," & reader("tb4_J401206") 'J4062
                     strLine += "," & reader("tb4_J401306") 'J4063
@@ -1191,7 +1191,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine += "," & (Fix(Decimal.Parse(reader("tb4_J401706")) * 10000) / 10000).ToString("0.0000") 'J4067
                     strLine += "," & reader("tb4_J401806") 'J4068
                     strLine += "," & reader("tb4_J401906") 'J4069
-                    strLine += "," & If(IsDBNull(reader("tb4_J401007")), "", If(reader("tb4_J401007") <> "", """" & reader("tb4_J401007") & """", "")) 'J4070
+                    strLine += "," & If(IsDBNull(reader("tb4_J401007")), "", If(reader("tb4_J401007") <> "", """" & Replace(reader("tb4_J401007"), """", """""") & """", "")) 'J4070
                     strLine += "," & reader("tb4_J401107") 'J4071
                     strLine += "," & reader("tb4_J401207") 'J4072
                     strLine += "," & reader("tb4_J401307") 'J4073
@@ -1200,7 +1200,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine += "," & (Fix(Decimal.Parse(reader("tb4_J401707")) * 10000) / 10000).ToString("0.0000") 'J4077
                     strLine += "," & reader("tb4_J401807") 'J4078
                     strLine += "," & reader("tb4_J401907") 'J4079
-                    strLine += "," & If(IsDBNull(reader("tb4_J401008")), "", If(reader("tb4_J401008") <> "", """" & reader("tb4_J401008") & """", "")) 'J4080
+                    strLine += "," & If(IsDBNull(reader("tb4_J401008")), "", If(reader("tb4_J401008") <> "", """" & Replace(reader("tb4_J401008"), """", """""") & """", "")) 'J4080
                     strLine += "," & reader("tb4_J401108") 'J4081
                     strLine += "," & reader("tb4_J401208") 'J4082
                     strLine += "," & reader("tb4_J401308") 'J4083
@@ -1209,7 +1209,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine += "," & (Fix(Decimal.Parse(reader("tb4_J401708")) * 10000) / 10000).ToString("0.0000") 'J4087
                     strLine += "," & reader("tb4_J401808") 'J4088
                     strLine += "," & reader("tb4_J401908") 'J4089
-                    strLine += "," & If(IsDBNull(reader("tb4_J401009")), "", If(reader("tb4_J401009") <> "", """" & reader("tb4_J401009") & """", "")) 'J4090
+                    strLine += "," & If(IsDBNull(reader("tb4_J401009")), "", If(reader("tb4_J401009") <> "", """" & Replace(reader("tb4_J401009"), """", """""") & """", "")) 'J4090
                     strLine += "," & reader("tb4_J401109") 'J4091
                     strLine += "," & reader("tb4_J401209") 'J4092
                     strLine += "," & reader("tb4_J401309") 'J4093

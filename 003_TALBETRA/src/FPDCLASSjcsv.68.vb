@@ -306,7 +306,7 @@ Partial Public Class FPDCLASSjcsv
                     line &= "," & Val(dr2.Item("tb1_HCD")).ToString("000")
                     ' The insurer name is quoted when 保険者マスタ has one for this TCD and HCD. When
                     ' the lookup gives an empty string, the field is left empty with no quotes.
-                    line &= "," & If(Refer("保険者マスタ", "HNM", "TCD=" & dr2.Item("tb1_TCD") & " AND " & "HCD" & "=" & dr2.Item("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & dr2.Item("tb1_TCD") & " AND " & "HCD" & "=" & dr2.Item("tb1_HCD")) & """", "")
+                    line &= "," & If(Refer("保険者マスタ", "HNM", "TCD=" & dr2.Item("tb1_TCD") & " AND " & "HCD" & "=" & dr2.Item("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & dr2.Item("tb1_TCD") & " AND " & "HCD" & "=" & dr2.Item("tb1_HCD")), """", """""") & """", "")
                     ' This truncates toward zero at 8 decimal places rather than rounding. For
                     ' example, 1.234567899 becomes 1.23456789 and -2.000000019 becomes
                     ' -2.00000001. The result is always printed with exactly 8 decimals.

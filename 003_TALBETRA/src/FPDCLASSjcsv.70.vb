@@ -369,7 +369,7 @@ Partial Public Class FPDCLASSjcsv
                     sqlCsv &= "," & CDbl(Val(rsRecept("tb1_HCD"))).ToString("000")
                     'CSV項目(保険者名)
                     sqlCsv &= "," &
-                        If(Refer("保険者マスタ", "HNM", "TCD=" & rsRecept("tb1_TCD") & " AND " & "HCD" & "=" & rsRecept("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & rsRecept("tb1_TCD") & " AND " & "HCD" & "=" & rsRecept("tb1_HCD")) & """", "")
+                        If(Refer("保険者マスタ", "HNM", "TCD=" & rsRecept("tb1_TCD") & " AND " & "HCD" & "=" & rsRecept("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & rsRecept("tb1_TCD") & " AND " & "HCD" & "=" & rsRecept("tb1_HCD")), """", """""") & """", "")
                     'CSV項目(J0001)
                     sqlCsv &= "," & (CDec(Fix(Decimal.Parse(rsRecept("tb1_J0001")) * 100000000) / 100000000)).ToString("0.00000000")
                     'CSV項目(J0011)

@@ -822,7 +822,7 @@ Partial Public Class FPDCLASSjcsv
                     ' The name lookup is keyed on tb1's TCD and HCD and runs twice per row: once
                     ' to test the result and once to write it. An empty result leaves the field
                     ' blank and unquoted; any other result is wrapped in double quotes.
-                    msg &= "," & If(Refer("保険者マスタ", "HNM", "TCD=" & ds1("tb1_TCD") & " AND " & "HCD" & "=" & ds1("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & ds1("tb1_TCD") & " AND " & "HCD" & "=" & ds1("tb1_HCD")) & """", "")
+                    msg &= "," & If(Refer("保険者マスタ", "HNM", "TCD=" & ds1("tb1_TCD") & " AND " & "HCD" & "=" & ds1("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & ds1("tb1_TCD") & " AND " & "HCD" & "=" & ds1("tb1_HCD")), """", """""") & """", "")
 
                     ' J0151 is truncated to 8 decimals, not rounded. For example, 1.234567891 ×
                     ' 100000000 = 123456789.1; Fix gives 123456789; dividing by 100000000 gives
@@ -834,7 +834,7 @@ Partial Public Class FPDCLASSjcsv
 
                     ' Field 0 of each group is text. Both NULL and an empty string give an empty,
                     ' unquoted field; any other value is wrapped in double quotes.
-                    msg &= "," & If(IsDBNull(ds1("tb1_J101001")), "", If(ds1("tb1_J101001") <> "", """" & ds1("tb1_J101001") & """", ""))
+                    msg &= "," & If(IsDBNull(ds1("tb1_J101001")), "", If(ds1("tb1_J101001") <> "", """" & Replace(ds1("tb1_J101001"), """", """""") & """", ""))
 
                     ' The remaining fields are written unquoted, in their default string form. The
                     ' & operator turns a NULL into an empty field rather than throwing.
@@ -852,7 +852,7 @@ Partial Public Class FPDCLASSjcsv
                     msg &= "," & CDec(Fix(Decimal.Parse(CStr(ds1("tb1_J101701"))) * 10000) / 10000).ToString("0.0000")
                     msg &= "," & ds1("tb1_J101801")
                     msg &= "," & ds1("tb1_J101901")
-                    msg &= "," & If(IsDBNull(ds1("tb1_J101002")), "", If(ds1("tb1_J101002") <> "", """" & ds1("tb1_J101002") & """", ""))
+                    msg &= "," & If(IsDBNull(ds1("tb1_J101002")), "", If(ds1("tb1_J101002") <> "", """" & Replace(ds1("tb1_J101002"), """", """""") & """", ""))
 
                     msg &= "," & ds1("tb1_J101102")
                     msg &= "," & ds1("tb1_J101202")
@@ -863,7 +863,7 @@ Partial Public Class FPDCLASSjcsv
                     msg &= "," & CDec(Fix(Decimal.Parse(CStr(ds1("tb1_J101702"))) * 10000) / 10000).ToString("0.0000")
                     msg &= "," & ds1("tb1_J101802")
                     msg &= "," & ds1("tb1_J101902")
-                    msg &= "," & If(IsDBNull(ds1("tb1_J101003")), "", If(ds1("tb1_J101003") <> "", """" & ds1("tb1_J101003") & """", ""))
+                    msg &= "," & If(IsDBNull(ds1("tb1_J101003")), "", If(ds1("tb1_J101003") <> "", """" & Replace(ds1("tb1_J101003"), """", """""") & """", ""))
 
                     msg &= "," & ds1("tb1_J101103")
                     msg &= "," & ds1("tb1_J101203")
@@ -874,7 +874,7 @@ Partial Public Class FPDCLASSjcsv
                     msg &= "," & CDec(Fix(Decimal.Parse(CStr(ds1("tb1_J101703"))) * 10000) / 10000).ToString("0.0000")
                     msg &= "," & ds1("tb1_J101803")
                     msg &= "," & ds1("tb1_J101903")
-                    msg &= "," & If(IsDBNull(ds1("tb1_J101004")), "", If(ds1("tb1_J101004") <> "", """" & ds1("tb1_J101004") & """", ""))
+                    msg &= "," & If(IsDBNull(ds1("tb1_J101004")), "", If(ds1("tb1_J101004") <> "", """" & Replace(ds1("tb1_J101004"), """", """""") & """", ""))
 
                     msg &= "," & ds1("tb1_J101104")
                     msg &= "," & ds1("tb1_J101204")
@@ -885,7 +885,7 @@ Partial Public Class FPDCLASSjcsv
                     msg &= "," & CDec(Fix(Decimal.Parse(CStr(ds1("tb1_J101704"))) * 10000) / 10000).ToString("0.0000")
                     msg &= "," & ds1("tb1_J101804")
                     msg &= "," & ds1("tb1_J101904")
-                    msg &= "," & If(IsDBNull(ds1("tb1_J101005")), "", If(ds1("tb1_J101005") <> "", """" & ds1("tb1_J101005") & """", ""))
+                    msg &= "," & If(IsDBNull(ds1("tb1_J101005")), "", If(ds1("tb1_J101005") <> "", """" & Replace(ds1("tb1_J101005"), """", """""") & """", ""))
 
                     msg &= "," & ds1("tb1_J101105")
                     msg &= "," & ds1("tb1_J101205")
@@ -896,7 +896,7 @@ Partial Public Class FPDCLASSjcsv
                     msg &= "," & CDec(Fix(Decimal.Parse(CStr(ds1("tb1_J101705"))) * 10000) / 10000).ToString("0.0000")
                     msg &= "," & ds1("tb1_J101805")
                     msg &= "," & ds1("tb1_J101905")
-                    msg &= "," & If(IsDBNull(ds1("tb1_J101006")), "", If(ds1("tb1_J101006") <> "", """" & ds1("tb1_J101006") & """", ""))
+                    msg &= "," & If(IsDBNull(ds1("tb1_J101006")), "", If(ds1("tb1_J101006") <> "", """" & Replace(ds1("tb1_J101006"), """", """""") & """", ""))
 
                     msg &= "," & ds1("tb1_J101106")
                     msg &= "," & ds1("tb1_J101206")
@@ -907,7 +907,7 @@ Partial Public Class FPDCLASSjcsv
                     msg &= "," & CDec(Fix(Decimal.Parse(CStr(ds1("tb1_J101706"))) * 10000) / 10000).ToString("0.0000")
                     msg &= "," & ds1("tb1_J101806")
                     msg &= "," & ds1("tb1_J101906")
-                    msg &= "," & If(IsDBNull(ds1("tb1_J101007")), "", If(ds1("tb1_J101007") <> "", """" & ds1("tb1_J101007") & """", ""))
+                    msg &= "," & If(IsDBNull(ds1("tb1_J101007")), "", If(ds1("tb1_J101007") <> "", """" & Replace(ds1("tb1_J101007"), """", """""") & """", ""))
 
                     msg &= "," & ds1("tb1_J101107")
                     msg &= "," & ds1("tb1_J101207")
@@ -918,7 +918,7 @@ Partial Public Class FPDCLASSjcsv
                     msg &= "," & CDec(Fix(Decimal.Parse(CStr(ds1("tb1_J101707"))) * 10000) / 10000).ToString("0.0000")
                     msg &= "," & ds1("tb1_J101807")
                     msg &= "," & ds1("tb1_J101907")
-                    msg &= "," & If(IsDBNull(ds1("tb1_J101008")), "", If(ds1("tb1_J101008") <> "", """" & ds1("tb1_J101008") & """", ""))
+                    msg &= "," & If(IsDBNull(ds1("tb1_J101008")), "", If(ds1("tb1_J101008") <> "", """" & Replace(ds1("tb1_J101008"), """", """""") & """", ""))
 
                     msg &= "," & ds1("tb1_J101108")
                     msg &= "," & ds1("tb1_J101208")
@@ -929,7 +929,7 @@ Partial Public Class FPDCLASSjcsv
                     msg &= "," & CDec(Fix(Decimal.Parse(CStr(ds1("tb1_J101708"))) * 10000) / 10000).ToString("0.0000")
                     msg &= "," & ds1("tb1_J101808")
                     msg &= "," & ds1("tb1_J101908")
-                    msg &= "," & If(IsDBNull(ds1("tb1_J101009")), "", If(ds1("tb1_J101009") <> "", """" & ds1("tb1_J101009") & """", ""))
+                    msg &= "," & If(IsDBNull(ds1("tb1_J101009")), "", If(ds1("tb1_J101009") <> "", """" & Replace(ds1("tb1_J101009"), """", """""") & """", ""))
 
                     msg &= "," & ds1("tb1_J101109")
                     msg &= "," & ds1("tb1_J101209")
@@ -956,7 +956,7 @@ Partial Public Class FPDCLASSjcsv
 
                     ' tb2 fields follow the tb1 rules: field 0 is quoted text, field 7 is
                     ' truncated to 4 decimals, and the rest are written as they are.
-                    msg &= "," & If(IsDBNull(ds1("tb2_J201001")), "", If(ds1("tb2_J201001") <> "", """" & ds1("tb2_J201001") & """", ""))
+                    msg &= "," & If(IsDBNull(ds1("tb2_J201001")), "", If(ds1("tb2_J201001") <> "", """" & Replace(ds1("tb2_J201001"), """", """""") & """", ""))
 
                     msg &= "," & ds1("tb2_J201101")
                     msg &= "," & ds1("tb2_J201201")
@@ -967,7 +967,7 @@ Partial Public Class FPDCLASSjcsv
                     msg &= "," & CDec(Fix(Decimal.Parse(CStr(ds1("tb2_J201701"))) * 10000) / 10000).ToString("0.0000")
                     msg &= "," & ds1("tb2_J201801")
                     msg &= "," & ds1("tb2_J201901")
-                    msg &= "," & If(IsDBNull(ds1("tb2_J201002")), "", If(ds1("tb2_J201002") <> "", """" & ds1("tb2_J201002") & """", ""))
+                    msg &= "," & If(IsDBNull(ds1("tb2_J201002")), "", If(ds1("tb2_J201002") <> "", """" & Replace(ds1("tb2_J201002"), """", """""") & """", ""))
 
                     msg &= "," & ds1("tb2_J201102")
                     msg &= "," & ds1("tb2_J201202")
@@ -978,7 +978,7 @@ Partial Public Class FPDCLASSjcsv
                     msg &= "," & CDec(Fix(Decimal.Parse(CStr(ds1("tb2_J201702"))) * 10000) / 10000).ToString("0.0000")
                     msg &= "," & ds1("tb2_J201802")
                     msg &= "," & ds1("tb2_J201902")
-                    msg &= "," & If(IsDBNull(ds1("tb2_J201003")), "", If(ds1("tb2_J201003") <> "", """" & ds1("tb2_J201003") & """", ""))
+                    msg &= "," & If(IsDBNull(ds1("tb2_J201003")), "", If(ds1("tb2_J201003") <> "", """" & Replace(ds1("tb2_J201003"), """", """""") & """", ""))
 
                     msg &= "," & ds1("tb2_J201103")
                     msg &= "," & ds1("tb2_J201203")
@@ -989,7 +989,7 @@ Partial Public Class FPDCLASSjcsv
                     msg &= "," & CDec(Fix(Decimal.Parse(CStr(ds1("tb2_J201703"))) * 10000) / 10000).ToString("0.0000")
                     msg &= "," & ds1("tb2_J201803")
                     msg &= "," & ds1("tb2_J201903")
-                    msg &= "," & If(IsDBNull(ds1("tb2_J201004")), "", If(ds1("tb2_J201004") <> "", """" & ds1("tb2_J201004") & """", ""))
+                    msg &= "," & If(IsDBNull(ds1("tb2_J201004")), "", If(ds1("tb2_J201004") <> "", """" & Replace(ds1("tb2_J201004"), """", """""") & """", ""))
 
                     msg &= "," & ds1("tb2_J201104")
                     msg &= "," & ds1("tb2_J201204")
@@ -1000,7 +1000,7 @@ Partial Public Class FPDCLASSjcsv
                     msg &= "," & CDec(Fix(Decimal.Parse(CStr(ds1("tb2_J201704"))) * 10000) / 10000).ToString("0.0000")
                     msg &= "," & ds1("tb2_J201804")
                     msg &= "," & ds1("tb2_J201904")
-                    msg &= "," & If(IsDBNull(ds1("tb2_J201005")), "", If(ds1("tb2_J201005") <> "", """" & ds1("tb2_J201005") & """", ""))
+                    msg &= "," & If(IsDBNull(ds1("tb2_J201005")), "", If(ds1("tb2_J201005") <> "", """" & Replace(ds1("tb2_J201005"), """", """""") & """", ""))
 
                     msg &= "," & ds1("tb2_J201105")
                     msg &= "," & ds1("tb2_J201205")
@@ -1011,7 +1011,7 @@ Partial Public Class FPDCLASSjcsv
                     msg &= "," & CDec(Fix(Decimal.Parse(CStr(ds1("tb2_J201705"))) * 10000) / 10000).ToString("0.0000")
                     msg &= "," & ds1("tb2_J201805")
                     msg &= "," & ds1("tb2_J201905")
-                    msg &= "," & If(IsDBNull(ds1("tb2_J201006")), "", If(ds1("tb2_J201006") <> "", """" & ds1("tb2_J201006") & """", ""))
+                    msg &= "," & If(IsDBNull(ds1("tb2_J201006")), "", If(ds1("tb2_J201006") <> "", """" & Replace(ds1("tb2_J201006"), """", """""") & """", ""))
 
                     msg &= "," & ds1("tb2_J201106")
                     msg &= "," & ds1("tb2_J201206")
@@ -1022,7 +1022,7 @@ Partial Public Class FPDCLASSjcsv
                     msg &= "," & CDec(Fix(Decimal.Parse(CStr(ds1("tb2_J201706"))) * 10000) / 10000).ToString("0.0000")
                     msg &= "," & ds1("tb2_J201806")
                     msg &= "," & ds1("tb2_J201906")
-                    msg &= "," & If(IsDBNull(ds1("tb2_J201007")), "", If(ds1("tb2_J201007") <> "", """" & ds1("tb2_J201007") & """", ""))
+                    msg &= "," & If(IsDBNull(ds1("tb2_J201007")), "", If(ds1("tb2_J201007") <> "", """" & Replace(ds1("tb2_J201007"), """", """""") & """", ""))
 
                     msg &= "," & ds1("tb2_J201107")
                     msg &= "," & ds1("tb2_J201207")
@@ -1033,7 +1033,7 @@ Partial Public Class FPDCLASSjcsv
                     msg &= "," & CDec(Fix(Decimal.Parse(CStr(ds1("tb2_J201707"))) * 10000) / 10000).ToString("0.0000")
                     msg &= "," & ds1("tb2_J201807")
                     msg &= "," & ds1("tb2_J201907")
-                    msg &= "," & If(IsDBNull(ds1("tb2_J201008")), "", If(ds1("tb2_J201008") <> "", """" & ds1("tb2_J201008") & """", ""))
+                    msg &= "," & If(IsDBNull(ds1("tb2_J201008")), "", If(ds1("tb2_J201008") <> "", """" & Replace(ds1("tb2_J201008"), """", """""") & """", ""))
 
                     msg &= "," & ds1("tb2_J201108")
                     msg &= "," & ds1("tb2_J201208")
@@ -1044,7 +1044,7 @@ Partial Public Class FPDCLASSjcsv
                     msg &= "," & CDec(Fix(Decimal.Parse(CStr(ds1("tb2_J201708"))) * 10000) / 10000).ToString("0.0000")
                     msg &= "," & ds1("tb2_J201808")
                     msg &= "," & ds1("tb2_J201908")
-                    msg &= "," & If(IsDBNull(ds1("tb2_J201009")), "", If(ds1("tb2_J201009") <> "", """" & ds1("tb2_J201009") & """", ""))
+                    msg &= "," & If(IsDBNull(ds1("tb2_J201009")), "", If(ds1("tb2_J201009") <> "", """" & Replace(ds1("tb2_J201009"), """", """""") & """", ""))
 
                     msg &= "," & ds1("tb2_J201109")
                     msg &= "," & ds1("tb2_J201209")
@@ -1069,7 +1069,7 @@ Partial Public Class FPDCLASSjcsv
 
                     ' Each tb3 group has nine data fields because field 6 is absent. Field 7 is
                     ' still truncated to 4 decimals.
-                    msg &= "," & If(IsDBNull(ds1("tb3_J301001")), "", If(ds1("tb3_J301001") <> "", """" & ds1("tb3_J301001") & """", ""))
+                    msg &= "," & If(IsDBNull(ds1("tb3_J301001")), "", If(ds1("tb3_J301001") <> "", """" & Replace(ds1("tb3_J301001"), """", """""") & """", ""))
 
                     msg &= "," & ds1("tb3_J301101")
                     msg &= "," & ds1("tb3_J301201")
@@ -1079,7 +1079,7 @@ Partial Public Class FPDCLASSjcsv
                     msg &= "," & CDec(Fix(Decimal.Parse(CStr(ds1("tb3_J301701"))) * 10000) / 10000).ToString("0.0000")
                     msg &= "," & ds1("tb3_J301801")
                     msg &= "," & ds1("tb3_J301901")
-                    msg &= "," & If(IsDBNull(ds1("tb3_J301002")), "", If(ds1("tb3_J301002") <> "", """" & ds1("tb3_J301002") & """", ""))
+                    msg &= "," & If(IsDBNull(ds1("tb3_J301002")), "", If(ds1("tb3_J301002") <> "", """" & Replace(ds1("tb3_J301002"), """", """""") & """", ""))
 
                     msg &= "," & ds1("tb3_J301102")
                     msg &= "," & ds1("tb3_J301202")
@@ -1089,7 +1089,7 @@ Partial Public Class FPDCLASSjcsv
                     msg &= "," & CDec(Fix(Decimal.Parse(CStr(ds1("tb3_J301702"))) * 10000) / 10000).ToString("0.0000")
                     msg &= "," & ds1("tb3_J301802")
                     msg &= "," & ds1("tb3_J301902")
-                    msg &= "," & If(IsDBNull(ds1("tb3_J301003")), "", If(ds1("tb3_J301003") <> "", """" & ds1("tb3_J301003") & """", ""))
+                    msg &= "," & If(IsDBNull(ds1("tb3_J301003")), "", If(ds1("tb3_J301003") <> "", """" & Replace(ds1("tb3_J301003"), """", """""") & """", ""))
 
                     msg &= "," & ds1("tb3_J301103")
                     msg &= "," & ds1("tb3_J301203")
@@ -1099,7 +1099,7 @@ Partial Public Class FPDCLASSjcsv
                     msg &= "," & CDec(Fix(Decimal.Parse(CStr(ds1("tb3_J301703"))) * 10000) / 10000).ToString("0.0000")
                     msg &= "," & ds1("tb3_J301803")
                     msg &= "," & ds1("tb3_J301903")
-                    msg &= "," & If(IsDBNull(ds1("tb3_J301004")), "", If(ds1("tb3_J301004") <> "", """" & ds1("tb3_J301004") & """", ""))
+                    msg &= "," & If(IsDBNull(ds1("tb3_J301004")), "", If(ds1("tb3_J301004") <> "", """" & Replace(ds1("tb3_J301004"), """", """""") & """", ""))
 
                     msg &= "," & ds1("tb3_J301104")
                     msg &= "," & ds1("tb3_J301204")
@@ -1109,7 +1109,7 @@ Partial Public Class FPDCLASSjcsv
                     msg &= "," & CDec(Fix(Decimal.Parse(CStr(ds1("tb3_J301704"))) * 10000) / 10000).ToString("0.0000")
                     msg &= "," & ds1("tb3_J301804")
                     msg &= "," & ds1("tb3_J301904")
-                    msg &= "," & If(IsDBNull(ds1("tb3_J301005")), "", If(ds1("tb3_J301005") <> "", """" & ds1("tb3_J301005") & """", ""))
+                    msg &= "," & If(IsDBNull(ds1("tb3_J301005")), "", If(ds1("tb3_J301005") <> "", """" & Replace(ds1("tb3_J301005"), """", """""") & """", ""))
 
                     msg &= "," & ds1("tb3_J301105")
                     msg &= "," & ds1("tb3_J301205")
@@ -1119,7 +1119,7 @@ Partial Public Class FPDCLASSjcsv
                     msg &= "," & CDec(Fix(Decimal.Parse(CStr(ds1("tb3_J301705"))) * 10000) / 10000).ToString("0.0000")
                     msg &= "," & ds1("tb3_J301805")
                     msg &= "," & ds1("tb3_J301905")
-                    msg &= "," & If(IsDBNull(ds1("tb3_J301006")), "", If(ds1("tb3_J301006") <> "", """" & ds1("tb3_J301006") & """", ""))
+                    msg &= "," & If(IsDBNull(ds1("tb3_J301006")), "", If(ds1("tb3_J301006") <> "", """" & Replace(ds1("tb3_J301006"), """", """""") & """", ""))
 
                     msg &= "," & ds1("tb3_J301106")
                     msg &= "," & ds1("tb3_J301206")
@@ -1129,7 +1129,7 @@ Partial Public Class FPDCLASSjcsv
                     msg &= "," & CDec(Fix(Decimal.Parse(CStr(ds1("tb3_J301706"))) * 10000) / 10000).ToString("0.0000")
                     msg &= "," & ds1("tb3_J301806")
                     msg &= "," & ds1("tb3_J301906")
-                    msg &= "," & If(IsDBNull(ds1("tb3_J301007")), "", If(ds1("tb3_J301007") <> "", """" & ds1("tb3_J301007") & """", ""))
+                    msg &= "," & If(IsDBNull(ds1("tb3_J301007")), "", If(ds1("tb3_J301007") <> "", """" & Replace(ds1("tb3_J301007"), """", """""") & """", ""))
 
                     msg &= "," & ds1("tb3_J301107")
                     msg &= "," & ds1("tb3_J301207")
@@ -1139,7 +1139,7 @@ Partial Public Class FPDCLASSjcsv
                     msg &= "," & CDec(Fix(Decimal.Parse(CStr(ds1("tb3_J301707"))) * 10000) / 10000).ToString("0.0000")
                     msg &= "," & ds1("tb3_J301807")
                     msg &= "," & ds1("tb3_J301907")
-                    msg &= "," & If(IsDBNull(ds1("tb3_J301008")), "", If(ds1("tb3_J301008") <> "", """" & ds1("tb3_J301008") & """", ""))
+                    msg &= "," & If(IsDBNull(ds1("tb3_J301008")), "", If(ds1("tb3_J301008") <> "", """" & Replace(ds1("tb3_J301008"), """", """""") & """", ""))
 
                     msg &= "," & ds1("tb3_J301108")
                     msg &= "," & ds1("tb3_J301208")
@@ -1149,7 +1149,7 @@ Partial Public Class FPDCLASSjcsv
                     msg &= "," & CDec(Fix(Decimal.Parse(CStr(ds1("tb3_J301708"))) * 10000) / 10000).ToString("0.0000")
                     msg &= "," & ds1("tb3_J301808")
                     msg &= "," & ds1("tb3_J301908")
-                    msg &= "," & If(IsDBNull(ds1("tb3_J301009")), "", If(ds1("tb3_J301009") <> "", """" & ds1("tb3_J301009") & """", ""))
+                    msg &= "," & If(IsDBNull(ds1("tb3_J301009")), "", If(ds1("tb3_J301009") <> "", """" & Replace(ds1("tb3_J301009"), """", """""") & """", ""))
 
                     msg &= "," & ds1("tb3_J301109")
                     msg &= "," & ds1("tb3_J301209")
@@ -1172,7 +1172,7 @@ Partial Public Class FPDCLASSjcsv
 
                     ' tb4 groups follow the tb3 layout: no field 6, and field 7 truncated to 4
                     ' decimals.
-                    msg &= "," & If(IsDBNull(ds1("tb4_J401001")), "", If(ds1("tb4_J401001") <> "", """" & ds1("tb4_J401001") & """", ""))
+                    msg &= "," & If(IsDBNull(ds1("tb4_J401001")), "", If(ds1("tb4_J401001") <> "", """" & Replace(ds1("tb4_J401001"), """", """""") & """", ""))
 
                     msg &= "," & ds1("tb4_J401101")
                     msg &= "," & ds1("tb4_J401201")
@@ -1182,7 +1182,7 @@ Partial Public Class FPDCLASSjcsv
                     msg &= "," & CDec(Fix(Decimal.Parse(CStr(ds1("tb4_J401701"))) * 10000) / 10000).ToString("0.0000")
                     msg &= "," & ds1("tb4_J401801")
                     msg &= "," & ds1("tb4_J401901")
-                    msg &= "," & If(IsDBNull(ds1("tb4_J401002")), "", If(ds1("tb4_J401002") <> "", """" & ds1("tb4_J401002") & """", ""))
+                    msg &= "," & If(IsDBNull(ds1("tb4_J401002")), "", If(ds1("tb4_J401002") <> "", """" & Replace(ds1("tb4_J401002"), """", """""") & """", ""))
 
                     msg &= "," & ds1("tb4_J401102")
                     msg &= "," & ds1("tb4_J401202")
@@ -1192,7 +1192,7 @@ Partial Public Class FPDCLASSjcsv
                     msg &= "," & CDec(Fix(Decimal.Parse(CStr(ds1("tb4_J401702"))) * 10000) / 10000).ToString("0.0000")
                     msg &= "," & ds1("tb4_J401802")
                     msg &= "," & ds1("tb4_J401902")
-                    msg &= "," & If(IsDBNull(ds1("tb4_J401003")), "", If(ds1("tb4_J401003") <> "", """" & ds1("tb4_J401003") & """", ""))
+                    msg &= "," & If(IsDBNull(ds1("tb4_J401003")), "", If(ds1("tb4_J401003") <> "", """" & Replace(ds1("tb4_J401003"), """", """""") & """", ""))
 
                     msg &= "," & ds1("tb4_J401103")
                     msg &= "," & ds1("tb4_J401203")
@@ -1202,7 +1202,7 @@ Partial Public Class FPDCLASSjcsv
                     msg &= "," & CDec(Fix(Decimal.Parse(CStr(ds1("tb4_J401703"))) * 10000) / 10000).ToString("0.0000")
                     msg &= "," & ds1("tb4_J401803")
                     msg &= "," & ds1("tb4_J401903")
-                    msg &= "," & If(IsDBNull(ds1("tb4_J401004")), "", If(ds1("tb4_J401004") <> "", """" & ds1("tb4_J401004") & """", ""))
+                    msg &= "," & If(IsDBNull(ds1("tb4_J401004")), "", If(ds1("tb4_J401004") <> "", """" & Replace(ds1("tb4_J401004"), """", """""") & """", ""))
 
                     msg &= "," & ds1("tb4_J401104")
                     msg &= "," & ds1("tb4_J401204")
@@ -1212,7 +1212,7 @@ Partial Public Class FPDCLASSjcsv
                     msg &= "," & CDec(Fix(Decimal.Parse(CStr(ds1("tb4_J401704"))) * 10000) / 10000).ToString("0.0000")
                     msg &= "," & ds1("tb4_J401804")
                     msg &= "," & ds1("tb4_J401904")
-                    msg &= "," & If(IsDBNull(ds1("tb4_J401005")), "", If(ds1("tb4_J401005") <> "", """" & ds1("tb4_J401005") & """", ""))
+                    msg &= "," & If(IsDBNull(ds1("tb4_J401005")), "", If(ds1("tb4_J401005") <> "", """" & Replace(ds1("tb4_J401005"), """", """""") & """", ""))
 
                     msg &= "," & ds1("tb4_J401105")
                     msg &= "," & ds1("tb4_J401205")
@@ -1222,7 +1222,7 @@ Partial Public Class FPDCLASSjcsv
                     msg &= "," & CDec(Fix(Decimal.Parse(CStr(ds1("tb4_J401705"))) * 10000) / 10000).ToString("0.0000")
                     msg &= "," & ds1("tb4_J401805")
                     msg &= "," & ds1("tb4_J401905")
-                    msg &= "," & If(IsDBNull(ds1("tb4_J401006")), "", If(ds1("tb4_J401006") <> "", """" & ds1("tb4_J401006") & """", ""))
+                    msg &= "," & If(IsDBNull(ds1("tb4_J401006")), "", If(ds1("tb4_J401006") <> "", """" & Replace(ds1("tb4_J401006"), """", """""") & """", ""))
 
                     msg &= "," & ds1("tb4_J401106")
                     msg &= "," & ds1("tb4_J401206")
@@ -1232,7 +1232,7 @@ Partial Public Class FPDCLASSjcsv
                     msg &= "," & CDec(Fix(Decimal.Parse(CStr(ds1("tb4_J401706"))) * 10000) / 10000).ToString("0.0000")
                     msg &= "," & ds1("tb4_J401806")
                     msg &= "," & ds1("tb4_J401906")
-                    msg &= "," & If(IsDBNull(ds1("tb4_J401007")), "", If(ds1("tb4_J401007") <> "", """" & ds1("tb4_J401007") & """", ""))
+                    msg &= "," & If(IsDBNull(ds1("tb4_J401007")), "", If(ds1("tb4_J401007") <> "", """" & Replace(ds1("tb4_J401007"), """", """""") & """", ""))
 
                     msg &= "," & ds1("tb4_J401107")
                     msg &= "," & ds1("tb4_J401207")
@@ -1242,7 +1242,7 @@ Partial Public Class FPDCLASSjcsv
                     msg &= "," & CDec(Fix(Decimal.Parse(CStr(ds1("tb4_J401707"))) * 10000) / 10000).ToString("0.0000")
                     msg &= "," & ds1("tb4_J401807")
                     msg &= "," & ds1("tb4_J401907")
-                    msg &= "," & If(IsDBNull(ds1("tb4_J401008")), "", If(ds1("tb4_J401008") <> "", """" & ds1("tb4_J401008") & """", ""))
+                    msg &= "," & If(IsDBNull(ds1("tb4_J401008")), "", If(ds1("tb4_J401008") <> "", """" & Replace(ds1("tb4_J401008"), """", """""") & """", ""))
 
                     msg &= "," & ds1("tb4_J401108")
                     msg &= "," & ds1("tb4_J401208")
@@ -1252,7 +1252,7 @@ Partial Public Class FPDCLASSjcsv
                     msg &= "," & CDec(Fix(Decimal.Parse(CStr(ds1("tb4_J401708"))) * 10000) / 10000).ToString("0.0000")
                     msg &= "," & ds1("tb4_J401808")
                     msg &= "," & ds1("tb4_J401908")
-                    msg &= "," & If(IsDBNull(ds1("tb4_J401009")), "", If(ds1("tb4_J401009") <> "", """" & ds1("tb4_J401009") & """", ""))
+                    msg &= "," & If(IsDBNull(ds1("tb4_J401009")), "", If(ds1("tb4_J401009") <> "", """" & Replace(ds1("tb4_J401009"), """", """""") & """", ""))
 
                     msg &= "," & ds1("tb4_J401109")
                     msg &= "," & ds1("tb4_J401209")

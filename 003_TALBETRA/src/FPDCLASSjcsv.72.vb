@@ -317,7 +317,7 @@ Partial Public Class FPDCLASSjcsv
                     rCSV = rCSV & "," & Val(RS.Item("tb1_HCD")).ToString("000")
                     ' An empty insurer name gives an empty unquoted field; a found name is quoted.
                     ' The lookup runs twice per row with the same key.
-                    rCSV = rCSV & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & RS.Item("tb1_TCD") & " AND " & "HCD" & "=" & RS.Item("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & RS.Item("tb1_TCD") & " AND " & "HCD" & "=" & RS.Item("tb1_HCD")) & """", "")
+                    rCSV = rCSV & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & RS.Item("tb1_TCD") & " AND " & "HCD" & "=" & RS.Item("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & RS.Item("tb1_TCD") & " AND " & "HCD" & "=" & RS.Item("tb1_HCD")), """", """""") & """", "")
                     ' Truncates toward zero at eight decimals instead of rounding, then always
                     ' prints eight places. For example, 0.123456789 becomes 12345678.9 after
                     ' scaling, 12345678 after Fix, and 0.12345678 when written; -0.123456789

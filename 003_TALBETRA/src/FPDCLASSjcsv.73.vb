@@ -328,7 +328,7 @@ Partial Public Class FPDCLASSjcsv
                     ' The name is looked up in 保険者マスタ by TCD and HCD. A non-empty name is wrapped
                     ' in quotes. An empty result leaves the field empty, so the column count stays
                     ' the same.
-                    strWRITE &= "," & If(Refer("保険者マスタ", "HNM", CStr("TCD=" & dr("tb1_TCD") & " AND " & "HCD" & "=" & dr("tb1_HCD"))) <> "", """" & Refer("保険者マスタ", "HNM", CStr("TCD=" & dr("tb1_TCD") & " AND " & "HCD" & "=" & dr("tb1_HCD"))) & """", "")
+                    strWRITE &= "," & If(Refer("保険者マスタ", "HNM", CStr("TCD=" & dr("tb1_TCD") & " AND " & "HCD" & "=" & dr("tb1_HCD"))) <> "", """" & Replace(Refer("保険者マスタ", "HNM", CStr("TCD=" & dr("tb1_TCD") & " AND " & "HCD" & "=" & dr("tb1_HCD"))), """", """""") & """", "")
                     ' Multiplying by 10^8, applying Fix, and dividing back truncates toward zero
                     ' at 8 decimals instead of rounding. For example, 1.234567899 becomes
                     ' 1.23456789, and 2 prints as 2.00000000. A null value makes CStr throw, and

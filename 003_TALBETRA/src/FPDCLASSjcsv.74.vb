@@ -824,7 +824,7 @@ Partial Public Class FPDCLASSjcsv
                         ' The insurer name comes from 保険者マスタ by TCD and HCD. It is quoted when
                         ' found. When the lookup returns an empty string, the field is left empty
                         ' and unquoted, keeping the column in place.
-                        wSTR = wSTR & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & !tb1_TCD & " AND " & "HCD" & "=" & !tb1_HCD) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & !tb1_TCD & " AND " & "HCD" & "=" & !tb1_HCD) & """", "")
+                        wSTR = wSTR & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & !tb1_TCD & " AND " & "HCD" & "=" & !tb1_HCD) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & !tb1_TCD & " AND " & "HCD" & "=" & !tb1_HCD), """", """""") & """", "")
 
                         ' J0151 is taken from JISY08F32 for the same year, TCD and HCD, and cut to
                         ' eight decimals. For example, 0.123456789 becomes 12345678.9, then
@@ -839,7 +839,7 @@ Partial Public Class FPDCLASSjcsv
                         ' count stays the same either way. From here to the end of the row, fields
                         ' must keep exactly the order of the header labels, because nothing else
                         ' ties a value to its column.
-                        wSTR = wSTR & "," & If(IsDBNull(!tb1_J101001), "", If(!tb1_J101001 <> "", """" & !tb1_J101001 & """", ""))
+                        wSTR = wSTR & "," & If(IsDBNull(!tb1_J101001), "", If(!tb1_J101001 <> "", """" & Replace(!tb1_J101001, """", """""") & """", ""))
                         ' Plain counts are appended as they arrive from the reader, without quotes
                         ' or formatting.
                         wSTR = wSTR & "," & !tb1_J101101
@@ -860,7 +860,7 @@ Partial Public Class FPDCLASSjcsv
                         ' The two fields after each rate are plain values, appended unchanged.
                         wSTR = wSTR & "," & !tb1_J101801
                         wSTR = wSTR & "," & !tb1_J101901
-                        wSTR = wSTR & "," & If(IsDBNull(!tb1_J101002), "", If(!tb1_J101002 <> "", """" & !tb1_J101002 & """", ""))
+                        wSTR = wSTR & "," & If(IsDBNull(!tb1_J101002), "", If(!tb1_J101002 <> "", """" & Replace(!tb1_J101002, """", """""") & """", ""))
                         wSTR = wSTR & "," & !tb1_J101102
                         wSTR = wSTR & "," & !tb1_J101202
                         wSTR = wSTR & "," & !tb1_J101302
@@ -872,7 +872,7 @@ Partial Public Class FPDCLASSjcsv
 
                         wSTR = wSTR & "," & !tb1_J101802
                         wSTR = wSTR & "," & !tb1_J101902
-                        wSTR = wSTR & "," & If(IsDBNull(!tb1_J101003), "", If(!tb1_J101003 <> "", """" & !tb1_J101003 & """", ""))
+                        wSTR = wSTR & "," & If(IsDBNull(!tb1_J101003), "", If(!tb1_J101003 <> "", """" & Replace(!tb1_J101003, """", """""") & """", ""))
                         wSTR = wSTR & "," & !tb1_J101103
                         wSTR = wSTR & "," & !tb1_J101203
                         wSTR = wSTR & "," & !tb1_J101303
@@ -884,7 +884,7 @@ Partial Public Class FPDCLASSjcsv
 
                         wSTR = wSTR & "," & !tb1_J101803
                         wSTR = wSTR & "," & !tb1_J101903
-                        wSTR = wSTR & "," & If(IsDBNull(!tb1_J101004), "", If(!tb1_J101004 <> "", """" & !tb1_J101004 & """", ""))
+                        wSTR = wSTR & "," & If(IsDBNull(!tb1_J101004), "", If(!tb1_J101004 <> "", """" & Replace(!tb1_J101004, """", """""") & """", ""))
                         wSTR = wSTR & "," & !tb1_J101104
                         wSTR = wSTR & "," & !tb1_J101204
                         wSTR = wSTR & "," & !tb1_J101304
@@ -896,7 +896,7 @@ Partial Public Class FPDCLASSjcsv
 
                         wSTR = wSTR & "," & !tb1_J101804
                         wSTR = wSTR & "," & !tb1_J101904
-                        wSTR = wSTR & "," & If(IsDBNull(!tb1_J101005), "", If(!tb1_J101005 <> "", """" & !tb1_J101005 & """", ""))
+                        wSTR = wSTR & "," & If(IsDBNull(!tb1_J101005), "", If(!tb1_J101005 <> "", """" & Replace(!tb1_J101005, """", """""") & """", ""))
                         wSTR = wSTR & "," & !tb1_J101105
                         wSTR = wSTR & "," & !tb1_J101205
                         wSTR = wSTR & "," & !tb1_J101305
@@ -908,7 +908,7 @@ Partial Public Class FPDCLASSjcsv
 
                         wSTR = wSTR & "," & !tb1_J101805
                         wSTR = wSTR & "," & !tb1_J101905
-                        wSTR = wSTR & "," & If(IsDBNull(!tb1_J101006), "", If(!tb1_J101006 <> "", """" & !tb1_J101006 & """", ""))
+                        wSTR = wSTR & "," & If(IsDBNull(!tb1_J101006), "", If(!tb1_J101006 <> "", """" & Replace(!tb1_J101006, """", """""") & """", ""))
                         wSTR = wSTR & "," & !tb1_J101106
                         wSTR = wSTR & "," & !tb1_J101206
                         wSTR = wSTR & "," & !tb1_J101306
@@ -920,7 +920,7 @@ Partial Public Class FPDCLASSjcsv
 
                         wSTR = wSTR & "," & !tb1_J101806
                         wSTR = wSTR & "," & !tb1_J101906
-                        wSTR = wSTR & "," & If(IsDBNull(!tb1_J101007), "", If(!tb1_J101007 <> "", """" & !tb1_J101007 & """", ""))
+                        wSTR = wSTR & "," & If(IsDBNull(!tb1_J101007), "", If(!tb1_J101007 <> "", """" & Replace(!tb1_J101007, """", """""") & """", ""))
                         wSTR = wSTR & "," & !tb1_J101107
                         wSTR = wSTR & "," & !tb1_J101207
                         wSTR = wSTR & "," & !tb1_J101307
@@ -932,7 +932,7 @@ Partial Public Class FPDCLASSjcsv
 
                         wSTR = wSTR & "," & !tb1_J101807
                         wSTR = wSTR & "," & !tb1_J101907
-                        wSTR = wSTR & "," & If(IsDBNull(!tb1_J101008), "", If(!tb1_J101008 <> "", """" & !tb1_J101008 & """", ""))
+                        wSTR = wSTR & "," & If(IsDBNull(!tb1_J101008), "", If(!tb1_J101008 <> "", """" & Replace(!tb1_J101008, """", """""") & """", ""))
                         wSTR = wSTR & "," & !tb1_J101108
                         wSTR = wSTR & "," & !tb1_J101208
                         wSTR = wSTR & "," & !tb1_J101308
@@ -944,7 +944,7 @@ Partial Public Class FPDCLASSjcsv
 
                         wSTR = wSTR & "," & !tb1_J101808
                         wSTR = wSTR & "," & !tb1_J101908
-                        wSTR = wSTR & "," & If(IsDBNull(!tb1_J101009), "", If(!tb1_J101009 <> "", """" & !tb1_J101009 & """", ""))
+                        wSTR = wSTR & "," & If(IsDBNull(!tb1_J101009), "", If(!tb1_J101009 <> "", """" & Replace(!tb1_J101009, """", """""") & """", ""))
                         wSTR = wSTR & "," & !tb1_J101109
                         wSTR = wSTR & "," & !tb1_J101209
                         wSTR = wSTR & "," & !tb1_J101309
@@ -973,7 +973,7 @@ Partial Public Class FPDCLASSjcsv
 
                         ' tb2 groups use the same ten-field layout as tb1: the text field, six
                         ' plain values, the cut rate, then two plain values.
-                        wSTR = wSTR & "," & If(IsDBNull(!tb2_J201001), "", If(!tb2_J201001 <> "", """" & !tb2_J201001 & """", ""))
+                        wSTR = wSTR & "," & If(IsDBNull(!tb2_J201001), "", If(!tb2_J201001 <> "", """" & Replace(!tb2_J201001, """", """""") & """", ""))
                         wSTR = wSTR & "," & !tb2_J201101
                         wSTR = wSTR & "," & !tb2_J201201
                         wSTR = wSTR & "," & !tb2_J201301
@@ -985,7 +985,7 @@ Partial Public Class FPDCLASSjcsv
 
                         wSTR = wSTR & "," & !tb2_J201801
                         wSTR = wSTR & "," & !tb2_J201901
-                        wSTR = wSTR & "," & If(IsDBNull(!tb2_J201002), "", If(!tb2_J201002 <> "", """" & !tb2_J201002 & """", ""))
+                        wSTR = wSTR & "," & If(IsDBNull(!tb2_J201002), "", If(!tb2_J201002 <> "", """" & Replace(!tb2_J201002, """", """""") & """", ""))
                         wSTR = wSTR & "," & !tb2_J201102
                         wSTR = wSTR & "," & !tb2_J201202
                         wSTR = wSTR & "," & !tb2_J201302
@@ -997,7 +997,7 @@ Partial Public Class FPDCLASSjcsv
 
                         wSTR = wSTR & "," & !tb2_J201802
                         wSTR = wSTR & "," & !tb2_J201902
-                        wSTR = wSTR & "," & If(IsDBNull(!tb2_J201003), "", If(!tb2_J201003 <> "", """" & !tb2_J201003 & """", ""))
+                        wSTR = wSTR & "," & If(IsDBNull(!tb2_J201003), "", If(!tb2_J201003 <> "", """" & Replace(!tb2_J201003, """", """""") & """", ""))
                         wSTR = wSTR & "," & !tb2_J201103
                         wSTR = wSTR & "," & !tb2_J201203
                         wSTR = wSTR & "," & !tb2_J201303
@@ -1009,7 +1009,7 @@ Partial Public Class FPDCLASSjcsv
 
                         wSTR = wSTR & "," & !tb2_J201803
                         wSTR = wSTR & "," & !tb2_J201903
-                        wSTR = wSTR & "," & If(IsDBNull(!tb2_J201004), "", If(!tb2_J201004 <> "", """" & !tb2_J201004 & """", ""))
+                        wSTR = wSTR & "," & If(IsDBNull(!tb2_J201004), "", If(!tb2_J201004 <> "", """" & Replace(!tb2_J201004, """", """""") & """", ""))
                         wSTR = wSTR & "," & !tb2_J201104
                         wSTR = wSTR & "," & !tb2_J201204
                         wSTR = wSTR & "," & !tb2_J201304
@@ -1021,7 +1021,7 @@ Partial Public Class FPDCLASSjcsv
 
                         wSTR = wSTR & "," & !tb2_J201804
                         wSTR = wSTR & "," & !tb2_J201904
-                        wSTR = wSTR & "," & If(IsDBNull(!tb2_J201005), "", If(!tb2_J201005 <> "", """" & !tb2_J201005 & """", ""))
+                        wSTR = wSTR & "," & If(IsDBNull(!tb2_J201005), "", If(!tb2_J201005 <> "", """" & Replace(!tb2_J201005, """", """""") & """", ""))
                         wSTR = wSTR & "," & !tb2_J201105
                         wSTR = wSTR & "," & !tb2_J201205
                         wSTR = wSTR & "," & !tb2_J201305
@@ -1033,7 +1033,7 @@ Partial Public Class FPDCLASSjcsv
 
                         wSTR = wSTR & "," & !tb2_J201805
                         wSTR = wSTR & "," & !tb2_J201905
-                        wSTR = wSTR & "," & If(IsDBNull(!tb2_J201006), "", If(!tb2_J201006 <> "", """" & !tb2_J201006 & """", ""))
+                        wSTR = wSTR & "," & If(IsDBNull(!tb2_J201006), "", If(!tb2_J201006 <> "", """" & Replace(!tb2_J201006, """", """""") & """", ""))
                         wSTR = wSTR & "," & !tb2_J201106
                         wSTR = wSTR & "," & !tb2_J201206
                         wSTR = wSTR & "," & !tb2_J201306
@@ -1045,7 +1045,7 @@ Partial Public Class FPDCLASSjcsv
 
                         wSTR = wSTR & "," & !tb2_J201806
                         wSTR = wSTR & "," & !tb2_J201906
-                        wSTR = wSTR & "," & If(IsDBNull(!tb2_J201007), "", If(!tb2_J201007 <> "", """" & !tb2_J201007 & """", ""))
+                        wSTR = wSTR & "," & If(IsDBNull(!tb2_J201007), "", If(!tb2_J201007 <> "", """" & Replace(!tb2_J201007, """", """""") & """", ""))
                         wSTR = wSTR & "," & !tb2_J201107
                         wSTR = wSTR & "," & !tb2_J201207
                         wSTR = wSTR & "," & !tb2_J201307
@@ -1057,7 +1057,7 @@ Partial Public Class FPDCLASSjcsv
 
                         wSTR = wSTR & "," & !tb2_J201807
                         wSTR = wSTR & "," & !tb2_J201907
-                        wSTR = wSTR & "," & If(IsDBNull(!tb2_J201008), "", If(!tb2_J201008 <> "", """" & !tb2_J201008 & """", ""))
+                        wSTR = wSTR & "," & If(IsDBNull(!tb2_J201008), "", If(!tb2_J201008 <> "", """" & Replace(!tb2_J201008, """", """""") & """", ""))
                         wSTR = wSTR & "," & !tb2_J201108
                         wSTR = wSTR & "," & !tb2_J201208
                         wSTR = wSTR & "," & !tb2_J201308
@@ -1069,7 +1069,7 @@ Partial Public Class FPDCLASSjcsv
 
                         wSTR = wSTR & "," & !tb2_J201808
                         wSTR = wSTR & "," & !tb2_J201908
-                        wSTR = wSTR & "," & If(IsDBNull(!tb2_J201009), "", If(!tb2_J201009 <> "", """" & !tb2_J201009 & """", ""))
+                        wSTR = wSTR & "," & If(IsDBNull(!tb2_J201009), "", If(!tb2_J201009 <> "", """" & Replace(!tb2_J201009, """", """""") & """", ""))
                         wSTR = wSTR & "," & !tb2_J201109
                         wSTR = wSTR & "," & !tb2_J201209
                         wSTR = wSTR & "," & !tb2_J201309
@@ -1097,7 +1097,7 @@ Partial Public Class FPDCLASSjcsv
                         ' tb3 groups have nine fields: the text field, five plain values (items 1
                         ' to 5), the cut rate (item 7) and two plain values (items 8 and 9). Item
                         ' 6 is skipped, matching the header gap.
-                        wSTR = wSTR & "," & If(IsDBNull(!tb3_J301001), "", If(!tb3_J301001 <> "", """" & !tb3_J301001 & """", ""))
+                        wSTR = wSTR & "," & If(IsDBNull(!tb3_J301001), "", If(!tb3_J301001 <> "", """" & Replace(!tb3_J301001, """", """""") & """", ""))
                         wSTR = wSTR & "," & !tb3_J301101
                         wSTR = wSTR & "," & !tb3_J301201
                         wSTR = wSTR & "," & !tb3_J301301
@@ -1108,7 +1108,7 @@ Partial Public Class FPDCLASSjcsv
 
                         wSTR = wSTR & "," & !tb3_J301801
                         wSTR = wSTR & "," & !tb3_J301901
-                        wSTR = wSTR & "," & If(IsDBNull(!tb3_J301002), "", If(!tb3_J301002 <> "", """" & !tb3_J301002 & """", ""))
+                        wSTR = wSTR & "," & If(IsDBNull(!tb3_J301002), "", If(!tb3_J301002 <> "", """" & Replace(!tb3_J301002, """", """""") & """", ""))
                         wSTR = wSTR & "," & !tb3_J301102
                         wSTR = wSTR & "," & !tb3_J301202
                         wSTR = wSTR & "," & !tb3_J301302
@@ -1119,7 +1119,7 @@ Partial Public Class FPDCLASSjcsv
 
                         wSTR = wSTR & "," & !tb3_J301802
                         wSTR = wSTR & "," & !tb3_J301902
-                        wSTR = wSTR & "," & If(IsDBNull(!tb3_J301003), "", If(!tb3_J301003 <> "", """" & !tb3_J301003 & """", ""))
+                        wSTR = wSTR & "," & If(IsDBNull(!tb3_J301003), "", If(!tb3_J301003 <> "", """" & Replace(!tb3_J301003, """", """""") & """", ""))
                         wSTR = wSTR & "," & !tb3_J301103
                         wSTR = wSTR & "," & !tb3_J301203
                         wSTR = wSTR & "," & !tb3_J301303
@@ -1130,7 +1130,7 @@ Partial Public Class FPDCLASSjcsv
 
                         wSTR = wSTR & "," & !tb3_J301803
                         wSTR = wSTR & "," & !tb3_J301903
-                        wSTR = wSTR & "," & If(IsDBNull(!tb3_J301004), "", If(!tb3_J301004 <> "", """" & !tb3_J301004 & """", ""))
+                        wSTR = wSTR & "," & If(IsDBNull(!tb3_J301004), "", If(!tb3_J301004 <> "", """" & Replace(!tb3_J301004, """", """""") & """", ""))
                         wSTR = wSTR & "," & !tb3_J301104
                         wSTR = wSTR & "," & !tb3_J301204
                         wSTR = wSTR & "," & !tb3_J301304
@@ -1141,7 +1141,7 @@ Partial Public Class FPDCLASSjcsv
 
                         wSTR = wSTR & "," & !tb3_J301804
                         wSTR = wSTR & "," & !tb3_J301904
-                        wSTR = wSTR & "," & If(IsDBNull(!tb3_J301005), "", If(!tb3_J301005 <> "", """" & !tb3_J301005 & """", ""))
+                        wSTR = wSTR & "," & If(IsDBNull(!tb3_J301005), "", If(!tb3_J301005 <> "", """" & Replace(!tb3_J301005, """", """""") & """", ""))
                         wSTR = wSTR & "," & !tb3_J301105
                         wSTR = wSTR & "," & !tb3_J301205
                         wSTR = wSTR & "," & !tb3_J301305
@@ -1152,7 +1152,7 @@ Partial Public Class FPDCLASSjcsv
 
                         wSTR = wSTR & "," & !tb3_J301805
                         wSTR = wSTR & "," & !tb3_J301905
-                        wSTR = wSTR & "," & If(IsDBNull(!tb3_J301006), "", If(!tb3_J301006 <> "", """" & !tb3_J301006 & """", ""))
+                        wSTR = wSTR & "," & If(IsDBNull(!tb3_J301006), "", If(!tb3_J301006 <> "", """" & Replace(!tb3_J301006, """", """""") & """", ""))
                         wSTR = wSTR & "," & !tb3_J301106
                         wSTR = wSTR & "," & !tb3_J301206
                         wSTR = wSTR & "," & !tb3_J301306
@@ -1163,7 +1163,7 @@ Partial Public Class FPDCLASSjcsv
 
                         wSTR = wSTR & "," & !tb3_J301806
                         wSTR = wSTR & "," & !tb3_J301906
-                        wSTR = wSTR & "," & If(IsDBNull(!tb3_J301007), "", If(!tb3_J301007 <> "", """" & !tb3_J301007 & """", ""))
+                        wSTR = wSTR & "," & If(IsDBNull(!tb3_J301007), "", If(!tb3_J301007 <> "", """" & Replace(!tb3_J301007, """", """""") & """", ""))
                         wSTR = wSTR & "," & !tb3_J301107
                         wSTR = wSTR & "," & !tb3_J301207
                         wSTR = wSTR & "," & !tb3_J301307
@@ -1174,7 +1174,7 @@ Partial Public Class FPDCLASSjcsv
 
                         wSTR = wSTR & "," & !tb3_J301807
                         wSTR = wSTR & "," & !tb3_J301907
-                        wSTR = wSTR & "," & If(IsDBNull(!tb3_J301008), "", If(!tb3_J301008 <> "", """" & !tb3_J301008 & """", ""))
+                        wSTR = wSTR & "," & If(IsDBNull(!tb3_J301008), "", If(!tb3_J301008 <> "", """" & Replace(!tb3_J301008, """", """""") & """", ""))
                         wSTR = wSTR & "," & !tb3_J301108
                         wSTR = wSTR & "," & !tb3_J301208
                         wSTR = wSTR & "," & !tb3_J301308
@@ -1185,7 +1185,7 @@ Partial Public Class FPDCLASSjcsv
 
                         wSTR = wSTR & "," & !tb3_J301808
                         wSTR = wSTR & "," & !tb3_J301908
-                        wSTR = wSTR & "," & If(IsDBNull(!tb3_J301009), "", If(!tb3_J301009 <> "", """" & !tb3_J301009 & """", ""))
+                        wSTR = wSTR & "," & If(IsDBNull(!tb3_J301009), "", If(!tb3_J301009 <> "", """" & Replace(!tb3_J301009, """", """""") & """", ""))
                         wSTR = wSTR & "," & !tb3_J301109
                         wSTR = wSTR & "," & !tb3_J301209
                         wSTR = wSTR & "," & !tb3_J301309
@@ -1208,7 +1208,7 @@ Partial Public Class FPDCLASSjcsv
                         wSTR = wSTR & "," & CStr(Refer2("JISY08F32", "J3509", "NENDO='" & !tb1_NENDO & "' AND " & "TCD" & "=" & !tb1_TCD & " AND " & "HCD" & "=" & !tb1_HCD))
 
                         ' tb4 uses the same nine-field group layout as tb3, with no item 6.
-                        wSTR = wSTR & "," & If(IsDBNull(!tb4_J401001), "", If(!tb4_J401001 <> "", """" & !tb4_J401001 & """", ""))
+                        wSTR = wSTR & "," & If(IsDBNull(!tb4_J401001), "", If(!tb4_J401001 <> "", """" & Replace(!tb4_J401001, """", """""") & """", ""))
                         wSTR = wSTR & "," & !tb4_J401101
                         wSTR = wSTR & "," & !tb4_J401201
                         wSTR = wSTR & "," & !tb4_J401301
@@ -1219,7 +1219,7 @@ Partial Public Class FPDCLASSjcsv
 
                         wSTR = wSTR & "," & !tb4_J401801
                         wSTR = wSTR & "," & !tb4_J401901
-                        wSTR = wSTR & "," & If(IsDBNull(!tb4_J401002), "", If(!tb4_J401002 <> "", """" & !tb4_J401002 & """", ""))
+                        wSTR = wSTR & "," & If(IsDBNull(!tb4_J401002), "", If(!tb4_J401002 <> "", """" & Replace(!tb4_J401002, """", """""") & """", ""))
                         wSTR = wSTR & "," & !tb4_J401102
                         wSTR = wSTR & "," & !tb4_J401202
                         wSTR = wSTR & "," & !tb4_J401302
@@ -1230,7 +1230,7 @@ Partial Public Class FPDCLASSjcsv
 
                         wSTR = wSTR & "," & !tb4_J401802
                         wSTR = wSTR & "," & !tb4_J401902
-                        wSTR = wSTR & "," & If(IsDBNull(!tb4_J401003), "", If(!tb4_J401003 <> "", """" & !tb4_J401003 & """", ""))
+                        wSTR = wSTR & "," & If(IsDBNull(!tb4_J401003), "", If(!tb4_J401003 <> "", """" & Replace(!tb4_J401003, """", """""") & """", ""))
                         wSTR = wSTR & "," & !tb4_J401103
                         wSTR = wSTR & "," & !tb4_J401203
                         wSTR = wSTR & "," & !tb4_J401303
@@ -1241,7 +1241,7 @@ Partial Public Class FPDCLASSjcsv
 
                         wSTR = wSTR & "," & !tb4_J401803
                         wSTR = wSTR & "," & !tb4_J401903
-                        wSTR = wSTR & "," & If(IsDBNull(!tb4_J401004), "", If(!tb4_J401004 <> "", """" & !tb4_J401004 & """", ""))
+                        wSTR = wSTR & "," & If(IsDBNull(!tb4_J401004), "", If(!tb4_J401004 <> "", """" & Replace(!tb4_J401004, """", """""") & """", ""))
                         wSTR = wSTR & "," & !tb4_J401104
                         wSTR = wSTR & "," & !tb4_J401204
                         wSTR = wSTR & "," & !tb4_J401304
@@ -1252,7 +1252,7 @@ Partial Public Class FPDCLASSjcsv
 
                         wSTR = wSTR & "," & !tb4_J401804
                         wSTR = wSTR & "," & !tb4_J401904
-                        wSTR = wSTR & "," & If(IsDBNull(!tb4_J401005), "", If(!tb4_J401005 <> "", """" & !tb4_J401005 & """", ""))
+                        wSTR = wSTR & "," & If(IsDBNull(!tb4_J401005), "", If(!tb4_J401005 <> "", """" & Replace(!tb4_J401005, """", """""") & """", ""))
                         wSTR = wSTR & "," & !tb4_J401105
                         wSTR = wSTR & "," & !tb4_J401205
                         wSTR = wSTR & "," & !tb4_J401305
@@ -1263,7 +1263,7 @@ Partial Public Class FPDCLASSjcsv
 
                         wSTR = wSTR & "," & !tb4_J401805
                         wSTR = wSTR & "," & !tb4_J401905
-                        wSTR = wSTR & "," & If(IsDBNull(!tb4_J401006), "", If(!tb4_J401006 <> "", """" & !tb4_J401006 & """", ""))
+                        wSTR = wSTR & "," & If(IsDBNull(!tb4_J401006), "", If(!tb4_J401006 <> "", """" & Replace(!tb4_J401006, """", """""") & """", ""))
                         wSTR = wSTR & "," & !tb4_J401106
                         wSTR = wSTR & "," & !tb4_J401206
                         wSTR = wSTR & "," & !tb4_J401306
@@ -1274,7 +1274,7 @@ Partial Public Class FPDCLASSjcsv
 
                         wSTR = wSTR & "," & !tb4_J401806
                         wSTR = wSTR & "," & !tb4_J401906
-                        wSTR = wSTR & "," & If(IsDBNull(!tb4_J401007), "", If(!tb4_J401007 <> "", """" & !tb4_J401007 & """", ""))
+                        wSTR = wSTR & "," & If(IsDBNull(!tb4_J401007), "", If(!tb4_J401007 <> "", """" & Replace(!tb4_J401007, """", """""") & """", ""))
                         wSTR = wSTR & "," & !tb4_J401107
                         wSTR = wSTR & "," & !tb4_J401207
                         wSTR = wSTR & "," & !tb4_J401307
@@ -1285,7 +1285,7 @@ Partial Public Class FPDCLASSjcsv
 
                         wSTR = wSTR & "," & !tb4_J401807
                         wSTR = wSTR & "," & !tb4_J401907
-                        wSTR = wSTR & "," & If(IsDBNull(!tb4_J401008), "", If(!tb4_J401008 <> "", """" & !tb4_J401008 & """", ""))
+                        wSTR = wSTR & "," & If(IsDBNull(!tb4_J401008), "", If(!tb4_J401008 <> "", """" & Replace(!tb4_J401008, """", """""") & """", ""))
                         wSTR = wSTR & "," & !tb4_J401108
                         wSTR = wSTR & "," & !tb4_J401208
                         wSTR = wSTR & "," & !tb4_J401308
@@ -1296,7 +1296,7 @@ Partial Public Class FPDCLASSjcsv
 
                         wSTR = wSTR & "," & !tb4_J401808
                         wSTR = wSTR & "," & !tb4_J401908
-                        wSTR = wSTR & "," & If(IsDBNull(!tb4_J401009), "", If(!tb4_J401009 <> "", """" & !tb4_J401009 & """", ""))
+                        wSTR = wSTR & "," & If(IsDBNull(!tb4_J401009), "", If(!tb4_J401009 <> "", """" & Replace(!tb4_J401009, """", """""") & """", ""))
                         wSTR = wSTR & "," & !tb4_J401109
                         wSTR = wSTR & "," & !tb4_J401209
                         wSTR = wSTR & "," & !tb4_J401309

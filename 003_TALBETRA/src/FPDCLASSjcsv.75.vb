@@ -318,7 +318,7 @@ Partial Public Class FPDCLASSjcsv
                     ' The name is looked up by prefecture and insurer number. It is quoted only
                     ' when the lookup is not empty. An empty name becomes an empty unquoted field,
                     ' which keeps the column count unchanged.
-                    W_TXT = W_TXT & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & DR("tb1_TCD") & " AND " & "HCD" & "=" & DR("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & DR("tb1_TCD") & " AND " & "HCD" & "=" & DR("tb1_HCD")) & """", "")
+                    W_TXT = W_TXT & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & DR("tb1_TCD") & " AND " & "HCD" & "=" & DR("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & DR("tb1_TCD") & " AND " & "HCD" & "=" & DR("tb1_HCD")), """", """""") & """", "")
                     ' The value is cut toward zero to 8 decimals, never rounded, and always
                     ' printed with 8 places. For example, 0.123456789 becomes 12345678.9, then
                     ' 12345678, then "0.12345678". Likewise -0.123456789 becomes "-0.12345678" and

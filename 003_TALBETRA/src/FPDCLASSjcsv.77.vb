@@ -330,7 +330,7 @@ Partial Public Class FPDCLASSjcsv
                     ' non-empty. An empty name still leaves its field, so later columns keep their
                     ' positions.
                     sDATA += "," & If(Refer("保険者マスタ", "HNM", ("TCD=" & dbReader("tb1_TCD") & " AND " & "HCD" & "=" & dbReader("tb1_HCD"))) <> "",
-                                      """" & Refer("保険者マスタ", "HNM", ("TCD=" & dbReader("tb1_TCD") & " AND " & "HCD" & "=" & dbReader("tb1_HCD"))) & """", "")
+                                      """" & Replace(Refer("保険者マスタ", "HNM", ("TCD=" & dbReader("tb1_TCD") & " AND " & "HCD" & "=" & dbReader("tb1_HCD"))), """", """""") & """", "")
                     ' Fix truncates at eight decimals instead of rounding, e.g. 1.234567899
                     ' becomes 1.23456789 and 2.5 becomes 2.50000000. Only J0001 and J0193 are
                     ' formatted this way; the other columns are written as returned.

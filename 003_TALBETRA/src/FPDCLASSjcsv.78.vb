@@ -816,7 +816,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine &= "," & Val(objRD("tb1_HCD")).ToString("000")
 
                     '保険者名
-                    strLine &= "," & If(Refer("保険者マスタ", "HNM", "TCD=" & objRD("tb1_TCD") & " AND " & "HCD" & "=" & objRD("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & objRD("tb1_TCD") & " AND " & "HCD" & "=" & objRD("tb1_HCD")) & """", "")
+                    strLine &= "," & If(Refer("保険者マスタ", "HNM", "TCD=" & objRD("tb1_TCD") & " AND " & "HCD" & "=" & objRD("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & objRD("tb1_TCD") & " AND " & "HCD" & "=" & objRD("tb1_HCD")), """", """""") & """", "")
 
                     'J0151
                     strLine &= "," & (Fix(Decimal.Parse(Refer2("JISY08F112", "J0151", "NENDO='" & objRD("tb1_NENDO") & "' AND " & "TCD" & "=" & objRD("tb1_TCD") & " AND " & "HCD" & "=" & objRD("tb1_HCD"))) * 100000000) / 100000000).ToString("0.00000000")
@@ -825,7 +825,7 @@ Partial Public Class FPDCLASSjcsv
                     ' unquoted field, and any other value is wrapped in double quotes. The
                     ' IsDBNull test must stay outside the comparison. The If operator evaluates
                     ' only the branch it selects, so the "<>" test never runs on a NULL.
-                    strLine &= "," & If(IsDBNull(objRD("tb1_J101001")), "", If(objRD("tb1_J101001") <> "", """" & objRD("tb1_J101001") & """", ""))
+                    strLine &= "," & If(IsDBNull(objRD("tb1_J101001")), "", If(objRD("tb1_J101001") <> "", """" & Replace(objRD("tb1_J101001"), """", """""") & """", ""))
                     strLine &= "," & objRD("tb1_J101101")
                     strLine &= "," & objRD("tb1_J101201")
                     strLine &= "," & objRD("tb1_J101301")
@@ -841,7 +841,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine &= "," & objRD("tb1_J101801")
                     strLine &= "," & objRD("tb1_J101901")
 
-                    strLine &= "," & If(IsDBNull(objRD("tb1_J101002")), "", If(objRD("tb1_J101002") <> "", """" & objRD("tb1_J101002") & """", ""))
+                    strLine &= "," & If(IsDBNull(objRD("tb1_J101002")), "", If(objRD("tb1_J101002") <> "", """" & Replace(objRD("tb1_J101002"), """", """""") & """", ""))
                     strLine &= "," & objRD("tb1_J101102")
                     strLine &= "," & objRD("tb1_J101202")
                     strLine &= "," & objRD("tb1_J101302")
@@ -852,7 +852,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine &= "," & objRD("tb1_J101802")
                     strLine &= "," & objRD("tb1_J101902")
 
-                    strLine &= "," & If(IsDBNull(objRD("tb1_J101003")), "", If(objRD("tb1_J101003") <> "", """" & objRD("tb1_J101003") & """", ""))
+                    strLine &= "," & If(IsDBNull(objRD("tb1_J101003")), "", If(objRD("tb1_J101003") <> "", """" & Replace(objRD("tb1_J101003"), """", """""") & """", ""))
                     strLine &= "," & objRD("tb1_J101103")
                     strLine &= "," & objRD("tb1_J101203")
                     strLine &= "," & objRD("tb1_J101303")
@@ -863,7 +863,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine &= "," & objRD("tb1_J101803")
                     strLine &= "," & objRD("tb1_J101903")
 
-                    strLine &= "," & If(IsDBNull(objRD("tb1_J101004")), "", If(objRD("tb1_J101004") <> "", """" & objRD("tb1_J101004") & """", ""))
+                    strLine &= "," & If(IsDBNull(objRD("tb1_J101004")), "", If(objRD("tb1_J101004") <> "", """" & Replace(objRD("tb1_J101004"), """", """""") & """", ""))
                     strLine &= "," & objRD("tb1_J101104")
                     strLine &= "," & objRD("tb1_J101204")
                     strLine &= "," & objRD("tb1_J101304")
@@ -874,7 +874,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine &= "," & objRD("tb1_J101804")
                     strLine &= "," & objRD("tb1_J101904")
 
-                    strLine &= "," & If(IsDBNull(objRD("tb1_J101005")), "", If(objRD("tb1_J101005") <> "", """" & objRD("tb1_J101005") & """", ""))
+                    strLine &= "," & If(IsDBNull(objRD("tb1_J101005")), "", If(objRD("tb1_J101005") <> "", """" & Replace(objRD("tb1_J101005"), """", """""") & """", ""))
                     strLine &= "," & objRD("tb1_J101105")
                     strLine &= "," & objRD("tb1_J101205")
                     strLine &= "," & objRD("tb1_J101305")
@@ -885,7 +885,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine &= "," & objRD("tb1_J101805")
                     strLine &= "," & objRD("tb1_J101905")
 
-                    strLine &= "," & If(IsDBNull(objRD("tb1_J101006")), "", If(objRD("tb1_J101006") <> "", """" & objRD("tb1_J101006") & """", ""))
+                    strLine &= "," & If(IsDBNull(objRD("tb1_J101006")), "", If(objRD("tb1_J101006") <> "", """" & Replace(objRD("tb1_J101006"), """", """""") & """", ""))
                     strLine &= "," & objRD("tb1_J101106")
                     strLine &= "," & objRD("tb1_J101206")
                     strLine &= "," & objRD("tb1_J101306")
@@ -896,7 +896,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine &= "," & objRD("tb1_J101806")
                     strLine &= "," & objRD("tb1_J101906")
 
-                    strLine &= "," & If(IsDBNull(objRD("tb1_J101007")), "", If(objRD("tb1_J101007") <> "", """" & objRD("tb1_J101007") & """", ""))
+                    strLine &= "," & If(IsDBNull(objRD("tb1_J101007")), "", If(objRD("tb1_J101007") <> "", """" & Replace(objRD("tb1_J101007"), """", """""") & """", ""))
                     strLine &= "," & objRD("tb1_J101107")
                     strLine &= "," & objRD("tb1_J101207")
                     strLine &= "," & objRD("tb1_J101307")
@@ -907,7 +907,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine &= "," & objRD("tb1_J101807")
                     strLine &= "," & objRD("tb1_J101907")
 
-                    strLine &= "," & If(IsDBNull(objRD("tb1_J101008")), "", If(objRD("tb1_J101008") <> "", """" & objRD("tb1_J101008") & """", ""))
+                    strLine &= "," & If(IsDBNull(objRD("tb1_J101008")), "", If(objRD("tb1_J101008") <> "", """" & Replace(objRD("tb1_J101008"), """", """""") & """", ""))
                     strLine &= "," & objRD("tb1_J101108")
                     strLine &= "," & objRD("tb1_J101208")
                     strLine &= "," & objRD("tb1_J101308")
@@ -918,7 +918,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine &= "," & objRD("tb1_J101808")
                     strLine &= "," & objRD("tb1_J101908")
 
-                    strLine &= "," & If(IsDBNull(objRD("tb1_J101009")), "", If(objRD("tb1_J101009") <> "", """" & objRD("tb1_J101009") & """", ""))
+                    strLine &= "," & If(IsDBNull(objRD("tb1_J101009")), "", If(objRD("tb1_J101009") <> "", """" & Replace(objRD("tb1_J101009"), """", """""") & """", ""))
                     strLine &= "," & objRD("tb1_J101109")
                     strLine &= "," & objRD("tb1_J101209")
                     strLine &= "," & objRD("tb1_J101309")
@@ -944,7 +944,7 @@ Partial Public Class FPDCLASSjcsv
 
                     ' The tb2 blocks repeat the tb1 layout exactly: text field 0, raw fields 1–6,
                     ' truncated field 7, raw fields 8–9.
-                    strLine &= "," & If(IsDBNull(objRD("tb2_J201001")), "", If(objRD("tb2_J201001") <> "", """" & objRD("tb2_J201001") & """", ""))
+                    strLine &= "," & If(IsDBNull(objRD("tb2_J201001")), "", If(objRD("tb2_J201001") <> "", """" & Replace(objRD("tb2_J201001"), """", """""") & """", ""))
                     strLine &= "," & objRD("tb2_J201101")
                     strLine &= "," & objRD("tb2_J201201")
                     strLine &= "," & objRD("tb2_J201301")
@@ -955,7 +955,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine &= "," & objRD("tb2_J201801")
                     strLine &= "," & objRD("tb2_J201901")
 
-                    strLine &= "," & If(IsDBNull(objRD("tb2_J201002")), "", If(objRD("tb2_J201002") <> "", """" & objRD("tb2_J201002") & """", ""))
+                    strLine &= "," & If(IsDBNull(objRD("tb2_J201002")), "", If(objRD("tb2_J201002") <> "", """" & Replace(objRD("tb2_J201002"), """", """""") & """", ""))
                     strLine &= "," & objRD("tb2_J201102")
                     strLine &= "," & objRD("tb2_J201202")
                     strLine &= "," & objRD("tb2_J201302")
@@ -966,7 +966,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine &= "," & objRD("tb2_J201802")
                     strLine &= "," & objRD("tb2_J201902")
 
-                    strLine &= "," & If(IsDBNull(objRD("tb2_J201003")), "", If(objRD("tb2_J201003") <> "", """" & objRD("tb2_J201003") & """", ""))
+                    strLine &= "," & If(IsDBNull(objRD("tb2_J201003")), "", If(objRD("tb2_J201003") <> "", """" & Replace(objRD("tb2_J201003"), """", """""") & """", ""))
                     strLine &= "," & objRD("tb2_J201103")
                     strLine &= "," & objRD("tb2_J201203")
                     strLine &= "," & objRD("tb2_J201303")
@@ -977,7 +977,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine &= "," & objRD("tb2_J201803")
                     strLine &= "," & objRD("tb2_J201903")
 
-                    strLine &= "," & If(IsDBNull(objRD("tb2_J201004")), "", If(objRD("tb2_J201004") <> "", """" & objRD("tb2_J201004") & """", ""))
+                    strLine &= "," & If(IsDBNull(objRD("tb2_J201004")), "", If(objRD("tb2_J201004") <> "", """" & Replace(objRD("tb2_J201004"), """", """""") & """", ""))
                     strLine &= "," & objRD("tb2_J201104")
                     strLine &= "," & objRD("tb2_J201204")
                     strLine &= "," & objRD("tb2_J201304")
@@ -988,7 +988,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine &= "," & objRD("tb2_J201804")
                     strLine &= "," & objRD("tb2_J201904")
 
-                    strLine &= "," & If(IsDBNull(objRD("tb2_J201005")), "", If(objRD("tb2_J201005") <> "", """" & objRD("tb2_J201005") & """", ""))
+                    strLine &= "," & If(IsDBNull(objRD("tb2_J201005")), "", If(objRD("tb2_J201005") <> "", """" & Replace(objRD("tb2_J201005"), """", """""") & """", ""))
                     strLine &= "," & objRD("tb2_J201105")
                     strLine &= "," & objRD("tb2_J201205")
                     strLine &= "," & objRD("tb2_J201305")
@@ -999,7 +999,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine &= "," & objRD("tb2_J201805")
                     strLine &= "," & objRD("tb2_J201905")
 
-                    strLine &= "," & If(IsDBNull(objRD("tb2_J201006")), "", If(objRD("tb2_J201006") <> "", """" & objRD("tb2_J201006") & """", ""))
+                    strLine &= "," & If(IsDBNull(objRD("tb2_J201006")), "", If(objRD("tb2_J201006") <> "", """" & Replace(objRD("tb2_J201006"), """", """""") & """", ""))
                     strLine &= "," & objRD("tb2_J201106")
                     strLine &= "," & objRD("tb2_J201206")
                     strLine &= "," & objRD("tb2_J201306")
@@ -1010,7 +1010,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine &= "," & objRD("tb2_J201806")
                     strLine &= "," & objRD("tb2_J201906")
 
-                    strLine &= "," & If(IsDBNull(objRD("tb2_J201007")), "", If(objRD("tb2_J201007") <> "", """" & objRD("tb2_J201007") & """", ""))
+                    strLine &= "," & If(IsDBNull(objRD("tb2_J201007")), "", If(objRD("tb2_J201007") <> "", """" & Replace(objRD("tb2_J201007"), """", """""") & """", ""))
                     strLine &= "," & objRD("tb2_J201107")
                     strLine &= "," & objRD("tb2_J201207")
                     strLine &= "," & objRD("tb2_J201307")
@@ -1021,7 +1021,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine &= "," & objRD("tb2_J201807")
                     strLine &= "," & objRD("tb2_J201907")
 
-                    strLine &= "," & If(IsDBNull(objRD("tb2_J201008")), "", If(objRD("tb2_J201008") <> "", """" & objRD("tb2_J201008") & """", ""))
+                    strLine &= "," & If(IsDBNull(objRD("tb2_J201008")), "", If(objRD("tb2_J201008") <> "", """" & Replace(objRD("tb2_J201008"), """", """""") & """", ""))
                     strLine &= "," & objRD("tb2_J201108")
                     strLine &= "," & objRD("tb2_J201208")
                     strLine &= "," & objRD("tb2_J201308")
@@ -1032,7 +1032,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine &= "," & objRD("tb2_J201808")
                     strLine &= "," & objRD("tb2_J201908")
 
-                    strLine &= "," & If(IsDBNull(objRD("tb2_J201009")), "", If(objRD("tb2_J201009") <> "", """" & objRD("tb2_J201009") & """", ""))
+                    strLine &= "," & If(IsDBNull(objRD("tb2_J201009")), "", If(objRD("tb2_J201009") <> "", """" & Replace(objRD("tb2_J201009"), """", """""") & """", ""))
                     strLine &= "," & objRD("tb2_J201109")
                     strLine &= "," & objRD("tb2_J201209")
                     strLine &= "," & objRD("tb2_J201309")
@@ -1055,7 +1055,7 @@ Partial Public Class FPDCLASSjcsv
                     ' The tb3 blocks have nine fields, not ten. There is no field 6, matching the
                     ' J3xx6 gaps in the header, and field 7 still gets the four-decimal
                     ' truncation. The header and the SELECT list follow the same layout.
-                    strLine &= "," & If(IsDBNull(objRD("tb3_J301001")), "", If(objRD("tb3_J301001") <> "", """" & objRD("tb3_J301001") & """", ""))
+                    strLine &= "," & If(IsDBNull(objRD("tb3_J301001")), "", If(objRD("tb3_J301001") <> "", """" & Replace(objRD("tb3_J301001"), """", """""") & """", ""))
                     strLine &= "," & objRD("tb3_J301101")
                     strLine &= "," & objRD("tb3_J301201")
                     strLine &= "," & objRD("tb3_J301301")
@@ -1065,7 +1065,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine &= "," & objRD("tb3_J301801")
                     strLine &= "," & objRD("tb3_J301901")
 
-                    strLine &= "," & If(IsDBNull(objRD("tb3_J301002")), "", If(objRD("tb3_J301002") <> "", """" & objRD("tb3_J301002") & """", ""))
+                    strLine &= "," & If(IsDBNull(objRD("tb3_J301002")), "", If(objRD("tb3_J301002") <> "", """" & Replace(objRD("tb3_J301002"), """", """""") & """", ""))
                     strLine &= "," & objRD("tb3_J301102")
                     strLine &= "," & objRD("tb3_J301202")
                     strLine &= "," & objRD("tb3_J301302")
@@ -1075,7 +1075,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine &= "," & objRD("tb3_J301802")
                     strLine &= "," & objRD("tb3_J301902")
 
-                    strLine &= "," & If(IsDBNull(objRD("tb3_J301003")), "", If(objRD("tb3_J301003") <> "", """" & objRD("tb3_J301003") & """", ""))
+                    strLine &= "," & If(IsDBNull(objRD("tb3_J301003")), "", If(objRD("tb3_J301003") <> "", """" & Replace(objRD("tb3_J301003"), """", """""") & """", ""))
                     strLine &= "," & objRD("tb3_J301103")
                     strLine &= "," & objRD("tb3_J301203")
                     strLine &= "," & objRD("tb3_J301303")
@@ -1085,7 +1085,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine &= "," & objRD("tb3_J301803")
                     strLine &= "," & objRD("tb3_J301903")
 
-                    strLine &= "," & If(IsDBNull(objRD("tb3_J301004")), "", If(objRD("tb3_J301004") <> "", """" & objRD("tb3_J301004") & """", ""))
+                    strLine &= "," & If(IsDBNull(objRD("tb3_J301004")), "", If(objRD("tb3_J301004") <> "", """" & Replace(objRD("tb3_J301004"), """", """""") & """", ""))
                     strLine &= "," & objRD("tb3_J301104")
                     strLine &= "," & objRD("tb3_J301204")
                     strLine &= "," & objRD("tb3_J301304")
@@ -1095,7 +1095,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine &= "," & objRD("tb3_J301804")
                     strLine &= "," & objRD("tb3_J301904")
 
-                    strLine &= "," & If(IsDBNull(objRD("tb3_J301005")), "", If(objRD("tb3_J301005") <> "", """" & objRD("tb3_J301005") & """", ""))
+                    strLine &= "," & If(IsDBNull(objRD("tb3_J301005")), "", If(objRD("tb3_J301005") <> "", """" & Replace(objRD("tb3_J301005"), """", """""") & """", ""))
                     strLine &= "," & objRD("tb3_J301105")
                     strLine &= "," & objRD("tb3_J301205")
                     strLine &= "," & objRD("tb3_J301305")
@@ -1105,7 +1105,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine &= "," & objRD("tb3_J301805")
                     strLine &= "," & objRD("tb3_J301905")
 
-                    strLine &= "," & If(IsDBNull(objRD("tb3_J301006")), "", If(objRD("tb3_J301006") <> "", """" & objRD("tb3_J301006") & """", ""))
+                    strLine &= "," & If(IsDBNull(objRD("tb3_J301006")), "", If(objRD("tb3_J301006") <> "", """" & Replace(objRD("tb3_J301006"), """", """""") & """", ""))
                     strLine &= "," & objRD("tb3_J301106")
                     strLine &= "," & objRD("tb3_J301206")
                     strLine &= "," & objRD("tb3_J301306")
@@ -1115,7 +1115,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine &= "," & objRD("tb3_J301806")
                     strLine &= "," & objRD("tb3_J301906")
 
-                    strLine &= "," & If(IsDBNull(objRD("tb3_J301007")), "", If(objRD("tb3_J301007") <> "", """" & objRD("tb3_J301007") & """", ""))
+                    strLine &= "," & If(IsDBNull(objRD("tb3_J301007")), "", If(objRD("tb3_J301007") <> "", """" & Replace(objRD("tb3_J301007"), """", """""") & """", ""))
                     strLine &= "," & objRD("tb3_J301107")
                     strLine &= "," & objRD("tb3_J301207")
                     strLine &= "," & objRD("tb3_J301307")
@@ -1125,7 +1125,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine &= "," & objRD("tb3_J301807")
                     strLine &= "," & objRD("tb3_J301907")
 
-                    strLine &= "," & If(IsDBNull(objRD("tb3_J301008")), "", If(objRD("tb3_J301008") <> "", """" & objRD("tb3_J301008") & """", ""))
+                    strLine &= "," & If(IsDBNull(objRD("tb3_J301008")), "", If(objRD("tb3_J301008") <> "", """" & Replace(objRD("tb3_J301008"), """", """""") & """", ""))
                     strLine &= "," & objRD("tb3_J301108")
                     strLine &= "," & objRD("tb3_J301208")
                     strLine &= "," & objRD("tb3_J301308")
@@ -1135,7 +1135,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine &= "," & objRD("tb3_J301808")
                     strLine &= "," & objRD("tb3_J301908")
 
-                    strLine &= "," & If(IsDBNull(objRD("tb3_J301009")), "", If(objRD("tb3_J301009") <> "", """" & objRD("tb3_J301009") & """", ""))
+                    strLine &= "," & If(IsDBNull(objRD("tb3_J301009")), "", If(objRD("tb3_J301009") <> "", """" & Replace(objRD("tb3_J301009"), """", """""") & """", ""))
                     strLine &= "," & objRD("tb3_J301109")
                     strLine &= "," & objRD("tb3_J301209")
                     strLine &= "," & objRD("tb3_J301309")
@@ -1157,7 +1157,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine &= "," & Refer2("JISY08F112", "J3509", "NENDO='" & objRD("tb1_NENDO") & "' AND " & "TCD" & "=" & objRD("tb1_TCD") & " AND " & "HCD" & "=" & objRD("tb1_HCD")) 'J3509
 
                     ' The tb4 blocks use the same nine-field layout as tb3, with no field 6.
-                    strLine &= "," & If(IsDBNull(objRD("tb4_J401001")), "", If(objRD("tb4_J401001") <> "", """" & objRD("tb4_J401001") & """", ""))
+                    strLine &= "," & If(IsDBNull(objRD("tb4_J401001")), "", If(objRD("tb4_J401001") <> "", """" & Replace(objRD("tb4_J401001"), """", """""") & """", ""))
                     strLine &= "," & objRD("tb4_J401101")
                     strLine &= "," & objRD("tb4_J401201")
                     strLine &= "," & objRD("tb4_J401301")
@@ -1167,7 +1167,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine &= "," & objRD("tb4_J401801")
                     strLine &= "," & objRD("tb4_J401901")
 
-                    strLine &= "," & If(IsDBNull(objRD("tb4_J401002")), "", If(objRD("tb4_J401002") <> "", """" & objRD("tb4_J401002") & """", ""))
+                    strLine &= "," & If(IsDBNull(objRD("tb4_J401002")), "", If(objRD("tb4_J401002") <> "", """" & Replace(objRD("tb4_J401002"), """", """""") & """", ""))
                     strLine &= "," & objRD("tb4_J401102")
                     strLine &= "," & objRD("tb4_J401202")
                     strLine &= "," & objRD("tb4_J401302")
@@ -1177,7 +1177,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine &= "," & objRD("tb4_J401802")
                     strLine &= "," & objRD("tb4_J401902")
 
-                    strLine &= "," & If(IsDBNull(objRD("tb4_J401003")), "", If(objRD("tb4_J401003") <> "", """" & objRD("tb4_J401003") & """", ""))
+                    strLine &= "," & If(IsDBNull(objRD("tb4_J401003")), "", If(objRD("tb4_J401003") <> "", """" & Replace(objRD("tb4_J401003"), """", """""") & """", ""))
                     strLine &= "," & objRD("tb4_J401103")
                     strLine &= "," & objRD("tb4_J401203")
                     strLine &= "," & objRD("tb4_J401303")
@@ -1187,7 +1187,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine &= "," & objRD("tb4_J401803")
                     strLine &= "," & objRD("tb4_J401903")
 
-                    strLine &= "," & If(IsDBNull(objRD("tb4_J401004")), "", If(objRD("tb4_J401004") <> "", """" & objRD("tb4_J401004") & """", ""))
+                    strLine &= "," & If(IsDBNull(objRD("tb4_J401004")), "", If(objRD("tb4_J401004") <> "", """" & Replace(objRD("tb4_J401004"), """", """""") & """", ""))
                     strLine &= "," & objRD("tb4_J401104")
                     strLine &= "," & objRD("tb4_J401204")
                     strLine &= "," & objRD("tb4_J401304")
@@ -1197,7 +1197,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine &= "," & objRD("tb4_J401804")
                     strLine &= "," & objRD("tb4_J401904")
 
-                    strLine &= "," & If(IsDBNull(objRD("tb4_J401005")), "", If(objRD("tb4_J401005") <> "", """" & objRD("tb4_J401005") & """", ""))
+                    strLine &= "," & If(IsDBNull(objRD("tb4_J401005")), "", If(objRD("tb4_J401005") <> "", """" & Replace(objRD("tb4_J401005"), """", """""") & """", ""))
                     strLine &= "," & objRD("tb4_J401105")
                     strLine &= "," & objRD("tb4_J401205")
                     strLine &= "," & objRD("tb4_J401305")
@@ -1207,7 +1207,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine &= "," & objRD("tb4_J401805")
                     strLine &= "," & objRD("tb4_J401905")
 
-                    strLine &= "," & If(IsDBNull(objRD("tb4_J401006")), "", If(objRD("tb4_J401006") <> "", """" & objRD("tb4_J401006") & """", ""))
+                    strLine &= "," & If(IsDBNull(objRD("tb4_J401006")), "", If(objRD("tb4_J401006") <> "", """" & Replace(objRD("tb4_J401006"), """", """""") & """", ""))
                     strLine &= "," & objRD("tb4_J401106")
                     strLine &= "," & objRD("tb4_J401206")
                     strLine &= "," & objRD("tb4_J401306")
@@ -1217,7 +1217,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine &= "," & objRD("tb4_J401806")
                     strLine &= "," & objRD("tb4_J401906")
 
-                    strLine &= "," & If(IsDBNull(objRD("tb4_J401007")), "", If(objRD("tb4_J401007") <> "", """" & objRD("tb4_J401007") & """", ""))
+                    strLine &= "," & If(IsDBNull(objRD("tb4_J401007")), "", If(objRD("tb4_J401007") <> "", """" & Replace(objRD("tb4_J401007"), """", """""") & """", ""))
                     strLine &= "," & objRD("tb4_J401107")
                     strLine &= "," & objRD("tb4_J401207")
                     strLine &= "," & objRD("tb4_J401307")
@@ -1227,7 +1227,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine &= "," & objRD("tb4_J401807")
                     strLine &= "," & objRD("tb4_J401907")
 
-                    strLine &= "," & If(IsDBNull(objRD("tb4_J401008")), "", If(objRD("tb4_J401008") <> "", """" & objRD("tb4_J401008") & """", ""))
+                    strLine &= "," & If(IsDBNull(objRD("tb4_J401008")), "", If(objRD("tb4_J401008") <> "", """" & Replace(objRD("tb4_J401008"), """", """""") & """", ""))
                     strLine &= "," & objRD("tb4_J401108")
                     strLine &= "," & objRD("tb4_J401208")
                     strLine &= "," & objRD("tb4_J401308")
@@ -1237,7 +1237,7 @@ Partial Public Class FPDCLASSjcsv
                     strLine &= "," & objRD("tb4_J401808")
                     strLine &= "," & objRD("tb4_J401908")
 
-                    strLine &= "," & If(IsDBNull(objRD("tb4_J401009")), "", If(objRD("tb4_J401009") <> "", """" & objRD("tb4_J401009") & """", ""))
+                    strLine &= "," & If(IsDBNull(objRD("tb4_J401009")), "", If(objRD("tb4_J401009") <> "", """" & Replace(objRD("tb4_J401009"), """", """""") & """", ""))
                     strLine &= "," & objRD("tb4_J401109")
                     strLine &= "," & objRD("tb4_J401209")
                     strLine &= "," & objRD("tb4_J401309")

@@ -317,7 +317,7 @@ Partial Public Class FPDCLASSjcsv
                     strOutput &= "," & Val(rd("tb1_HCD")).ToString("000")
                     ' The name is quoted only when 保険者マスタ returns a non-empty value. Otherwise the
                     ' column is left empty with no quotes, keeping the column count the same.
-                    strOutput &= "," & If(Refer("保険者マスタ", "HNM", "TCD=" & rd("tb1_TCD") & " AND " & "HCD" & "=" & rd("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & rd("tb1_TCD") & " AND " & "HCD" & "=" & rd("tb1_HCD")) & """", "")
+                    strOutput &= "," & If(Refer("保険者マスタ", "HNM", "TCD=" & rd("tb1_TCD") & " AND " & "HCD" & "=" & rd("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & rd("tb1_TCD") & " AND " & "HCD" & "=" & rd("tb1_HCD")), """", """""") & """", "")
 
                     ' Cuts J0001 to 8 decimals toward zero, then always prints 8 decimals. For
                     ' example, 0.123456789 becomes 0.12345678, -0.123456789 becomes -0.12345678,

@@ -101,7 +101,7 @@ Partial Public Class FPDCLASSjcsv
                     WW = WW & "," & Val(Read("tb1_HCD")).ToString("000")
                     ' The name is quoted only when found. A missing or empty name gives an empty
                     ' field, and the column count stays the same.
-                    WW = WW & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & Read("tb1_TCD") & " AND " & "HCD" & "=" & Read("tb1_HCD") & "") <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & Read("tb1_TCD") & " AND " & "HCD" & "=" & Read("tb1_HCD") & "") & """", "")
+                    WW = WW & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & Read("tb1_TCD") & " AND " & "HCD" & "=" & Read("tb1_HCD") & "") <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & Read("tb1_TCD") & " AND " & "HCD" & "=" & Read("tb1_HCD") & ""), """", """""") & """", "")
 
                     WW &= "," & Read("tb1_J0011")
                     WW &= "," & Read("tb1_J0012")
@@ -273,7 +273,7 @@ Partial Public Class FPDCLASSjcsv
 
                     'P1999/12/14 セット時の分
                     WW = WW & "," & Val(Read("tb1_HCD")).ToString("000")
-                    WW = WW & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & Read("tb1_TCD") & " AND " & "HCD" & "=" & Read("tb1_HCD") & "") <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & Read("tb1_TCD") & " AND " & "HCD" & "=" & Read("tb1_HCD") & "") & """", "")
+                    WW = WW & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & Read("tb1_TCD") & " AND " & "HCD" & "=" & Read("tb1_HCD") & "") <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & Read("tb1_TCD") & " AND " & "HCD" & "=" & Read("tb1_HCD") & ""), """", """""") & """", "")
 
                     WW &= "," & Read("tb1_J0011")
                     WW &= "," & Read("tb1_J0012")
@@ -301,8 +301,8 @@ Partial Public Class FPDCLASSjcsv
                     WW &= "," & Read("tb1_J0044")
                     ' Text columns are quoted only when non-null and non-empty; otherwise the
                     ' field is empty.
-                    WW &= "," & If(IsDBNull(Read("tb1_J0002")) = False AndAlso Read("tb1_J0002").Length > 0, """" & Read("tb1_J0002") & """", "")
-                    WW &= "," & If(IsDBNull(Read("tb1_J0003")) = False AndAlso Read("tb1_J0003").Length > 0, """" & Read("tb1_J0003") & """", "")
+                    WW &= "," & If(IsDBNull(Read("tb1_J0002")) = False AndAlso Read("tb1_J0002").Length > 0, """" & Replace(Read("tb1_J0002"), """", """""") & """", "")
+                    WW &= "," & If(IsDBNull(Read("tb1_J0003")) = False AndAlso Read("tb1_J0003").Length > 0, """" & Replace(Read("tb1_J0003"), """", """""") & """", "")
 
                     'P1765/issue/P0000074/20160825/add
                     If IsDBNull(Read("tb1_J0004")) = False Then
@@ -314,10 +314,10 @@ Partial Public Class FPDCLASSjcsv
                         ' fills the date column.
                         WW &= ",""　　  年  月  日"""
                     End If
-                    WW &= "," & If(IsDBNull(Read("tb1_J0151")) = False AndAlso Read("tb1_J0151").Length > 0, """" & Read("tb1_J0151") & """", "")
-                    WW &= "," & If(IsDBNull(Read("tb1_J0152")) = False AndAlso Read("tb1_J0152").Length > 0, """" & Read("tb1_J0152") & """", "")
-                    WW &= "," & If(IsDBNull(Read("tb1_J0153")) = False AndAlso Read("tb1_J0153").Length > 0, """" & Read("tb1_J0153") & """", "")
-                    WW &= "," & If(IsDBNull(Read("tb1_J0154")) = False AndAlso Read("tb1_J0154").Length > 0, """" & Read("tb1_J0154") & """", "")
+                    WW &= "," & If(IsDBNull(Read("tb1_J0151")) = False AndAlso Read("tb1_J0151").Length > 0, """" & Replace(Read("tb1_J0151"), """", """""") & """", "")
+                    WW &= "," & If(IsDBNull(Read("tb1_J0152")) = False AndAlso Read("tb1_J0152").Length > 0, """" & Replace(Read("tb1_J0152"), """", """""") & """", "")
+                    WW &= "," & If(IsDBNull(Read("tb1_J0153")) = False AndAlso Read("tb1_J0153").Length > 0, """" & Replace(Read("tb1_J0153"), """", """""") & """", "")
+                    WW &= "," & If(IsDBNull(Read("tb1_J0154")) = False AndAlso Read("tb1_J0154").Length > 0, """" & Replace(Read("tb1_J0154"), """", """""") & """", "")
 
 
                     writer.WriteLine(CNM_CUT(WW))

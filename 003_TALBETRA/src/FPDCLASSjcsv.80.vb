@@ -837,7 +837,7 @@ Partial Public Class FPDCLASSjcsv
                     ' to write it. A non-empty name is quoted. An empty one leaves an empty
                     ' unquoted field. The condition has no NENDO term, so every year of one TCD
                     ' and HCD pair gets the same name.
-                    OUTSTR = OUTSTR & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & RS1("tb1_TCD") & " AND " & "HCD" & "=" & RS1("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & RS1("tb1_TCD") & " AND " & "HCD" & "=" & RS1("tb1_HCD")) & """", "")                  'Ａ３
+                    OUTSTR = OUTSTR & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & RS1("tb1_TCD") & " AND " & "HCD" & "=" & RS1("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & RS1("tb1_TCD") & " AND " & "HCD" & "=" & RS1("tb1_HCD")), """", """""") & """", "")                  'Ａ３
 
                     ' JISY08F32C is keyed by NENDO, which is quoted as text, and by TCD and HCD,
                     ' which are inlined bare. The figure is truncated to eight decimals. For
@@ -849,7 +849,7 @@ Partial Public Class FPDCLASSjcsv
                     ' Field 0 of each group is the only source field that is quoted. NULL and an
                     ' empty value both give an empty unquoted field. Any other value is wrapped in
                     ' double quotes. The same rule opens every group in all four tables.
-                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb1_J101001")), "", If(RS1("tb1_J101001") <> "", """" & RS1("tb1_J101001") & """", "")) 'Ａ5
+                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb1_J101001")), "", If(RS1("tb1_J101001") <> "", """" & Replace(RS1("tb1_J101001"), """", """""") & """", "")) 'Ａ5
                     ' Fields 1–6, 8 and 9 are written unquoted, exactly as the reader returns
                     ' them, with no formatting. Their text therefore depends on the column's type.
                     OUTSTR = OUTSTR & "," & RS1("tb1_J101101") 'Ａ6
@@ -869,7 +869,7 @@ Partial Public Class FPDCLASSjcsv
                     OUTSTR = OUTSTR & "," & (Fix(Decimal.Parse(RS1("tb1_J101701")) * 10000) / 10000).ToString("0.0000") 'Ａ12
                     OUTSTR = OUTSTR & "," & RS1("tb1_J101801") 'Ａ13
                     OUTSTR = OUTSTR & "," & RS1("tb1_J101901") 'Ａ14
-                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb1_J101002")), "", If(RS1("tb1_J101002") <> "", """" & RS1("tb1_J101002") & """", "")) 'Ａ15
+                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb1_J101002")), "", If(RS1("tb1_J101002") <> "", """" & Replace(RS1("tb1_J101002"), """", """""") & """", "")) 'Ａ15
                     OUTSTR = OUTSTR & "," & RS1("tb1_J101102") 'Ａ16
                     OUTSTR = OUTSTR & "," & RS1("tb1_J101202") 'Ａ17
                     OUTSTR = OUTSTR & "," & RS1("tb1_J101302") 'Ａ18
@@ -879,7 +879,7 @@ Partial Public Class FPDCLASSjcsv
                     OUTSTR = OUTSTR & "," & (Fix(Decimal.Parse(RS1("tb1_J101702")) * 10000) / 10000).ToString("0.0000") 'Ａ22
                     OUTSTR = OUTSTR & "," & RS1("tb1_J101802") 'Ａ23
                     OUTSTR = OUTSTR & "," & RS1("tb1_J101902") 'Ａ24
-                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb1_J101003")), "", If(RS1("tb1_J101003") <> "", """" & RS1("tb1_J101003") & """", "")) 'Ａ25
+                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb1_J101003")), "", If(RS1("tb1_J101003") <> "", """" & Replace(RS1("tb1_J101003"), """", """""") & """", "")) 'Ａ25
                     OUTSTR = OUTSTR & "," & RS1("tb1_J101103") 'Ａ26
                     OUTSTR = OUTSTR & "," & RS1("tb1_J101203") 'Ａ27
                     OUTSTR = OUTSTR & "," & RS1("tb1_J101303") 'Ａ28
@@ -889,7 +889,7 @@ Partial Public Class FPDCLASSjcsv
                     OUTSTR = OUTSTR & "," & (Fix(Decimal.Parse(RS1("tb1_J101703")) * 10000) / 10000).ToString("0.0000") 'Ａ32
                     OUTSTR = OUTSTR & "," & RS1("tb1_J101803") 'Ａ33
                     OUTSTR = OUTSTR & "," & RS1("tb1_J101903") 'Ａ34
-                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb1_J101004")), "", If(RS1("tb1_J101004") <> "", """" & RS1("tb1_J101004") & """", "")) 'Ａ35
+                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb1_J101004")), "", If(RS1("tb1_J101004") <> "", """" & Replace(RS1("tb1_J101004"), """", """""") & """", "")) 'Ａ35
                     OUTSTR = OUTSTR & "," & RS1("tb1_J101104") 'Ａ36
                     OUTSTR = OUTSTR & "," & RS1("tb1_J101204") 'Ａ37
                     OUTSTR = OUTSTR & "," & RS1("tb1_J101304") 'Ａ38
@@ -899,7 +899,7 @@ Partial Public Class FPDCLASSjcsv
                     OUTSTR = OUTSTR & "," & (Fix(Decimal.Parse(RS1("tb1_J101704")) * 10000) / 10000).ToString("0.0000") 'Ａ42
                     OUTSTR = OUTSTR & "," & RS1("tb1_J101804") 'Ａ43
                     OUTSTR = OUTSTR & "," & RS1("tb1_J101904") 'Ａ44
-                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb1_J101005")), "", If(RS1("tb1_J101005") <> "", """" & RS1("tb1_J101005") & """", "")) 'Ａ45
+                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb1_J101005")), "", If(RS1("tb1_J101005") <> "", """" & Replace(RS1("tb1_J101005"), """", """""") & """", "")) 'Ａ45
                     OUTSTR = OUTSTR & "," & RS1("tb1_J101105") 'Ａ46
                     OUTSTR = OUTSTR & "," & RS1("tb1_J101205") 'Ａ47
                     OUTSTR = OUTSTR & "," & RS1("tb1_J101305") 'Ａ48
@@ -909,7 +909,7 @@ Partial Public Class FPDCLASSjcsv
                     OUTSTR = OUTSTR & "," & (Fix(Decimal.Parse(RS1("tb1_J101705")) * 10000) / 10000).ToString("0.0000") 'Ａ52
                     OUTSTR = OUTSTR & "," & RS1("tb1_J101805") 'Ａ53
                     OUTSTR = OUTSTR & "," & RS1("tb1_J101905") 'Ａ54
-                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb1_J101006")), "", If(RS1("tb1_J101006") <> "", """" & RS1("tb1_J101006") & """", "")) 'Ａ55
+                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb1_J101006")), "", If(RS1("tb1_J101006") <> "", """" & Replace(RS1("tb1_J101006"), """", """""") & """", "")) 'Ａ55
                     OUTSTR = OUTSTR & "," & RS1("tb1_J101106") 'Ａ56
                     OUTSTR = OUTSTR & "," & RS1("tb1_J101206") 'Ａ57
                     OUTSTR = OUTSTR & "," & RS1("tb1_J101306") 'Ａ58
@@ -919,7 +919,7 @@ Partial Public Class FPDCLASSjcsv
                     OUTSTR = OUTSTR & "," & (Fix(Decimal.Parse(RS1("tb1_J101706")) * 10000) / 10000).ToString("0.0000") 'Ａ62
                     OUTSTR = OUTSTR & "," & RS1("tb1_J101806") 'Ａ63
                     OUTSTR = OUTSTR & "," & RS1("tb1_J101906") 'Ａ64
-                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb1_J101007")), "", If(RS1("tb1_J101007") <> "", """" & RS1("tb1_J101007") & """", "")) 'Ａ65
+                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb1_J101007")), "", If(RS1("tb1_J101007") <> "", """" & Replace(RS1("tb1_J101007"), """", """""") & """", "")) 'Ａ65
                     OUTSTR = OUTSTR & "," & RS1("tb1_J101107") 'Ａ66
                     OUTSTR = OUTSTR & "," & RS1("tb1_J101207") 'Ａ67
                     OUTSTR = OUTSTR & "," & RS1("tb1_J101307") 'Ａ68
@@ -929,7 +929,7 @@ Partial Public Class FPDCLASSjcsv
                     OUTSTR = OUTSTR & "," & (Fix(Decimal.Parse(RS1("tb1_J101707")) * 10000) / 10000).ToString("0.0000") 'Ａ72
                     OUTSTR = OUTSTR & "," & RS1("tb1_J101807") 'Ａ73
                     OUTSTR = OUTSTR & "," & RS1("tb1_J101907") 'Ａ74
-                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb1_J101008")), "", If(RS1("tb1_J101008") <> "", """" & RS1("tb1_J101008") & """", "")) 'Ａ75
+                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb1_J101008")), "", If(RS1("tb1_J101008") <> "", """" & Replace(RS1("tb1_J101008"), """", """""") & """", "")) 'Ａ75
                     OUTSTR = OUTSTR & "," & RS1("tb1_J101108") 'Ａ76
                     OUTSTR = OUTSTR & "," & RS1("tb1_J101208") 'Ａ77
                     OUTSTR = OUTSTR & "," & RS1("tb1_J101308") 'Ａ78
@@ -939,7 +939,7 @@ Partial Public Class FPDCLASSjcsv
                     OUTSTR = OUTSTR & "," & (Fix(Decimal.Parse(RS1("tb1_J101708")) * 10000) / 10000).ToString("0.0000") 'Ａ82
                     OUTSTR = OUTSTR & "," & RS1("tb1_J101808") 'Ａ83
                     OUTSTR = OUTSTR & "," & RS1("tb1_J101908") 'Ａ84
-                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb1_J101009")), "", If(RS1("tb1_J101009") <> "", """" & RS1("tb1_J101009") & """", "")) 'Ａ85
+                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb1_J101009")), "", If(RS1("tb1_J101009") <> "", """" & Replace(RS1("tb1_J101009"), """", """""") & """", "")) 'Ａ85
                     OUTSTR = OUTSTR & "," & RS1("tb1_J101109") 'Ａ86
                     OUTSTR = OUTSTR & "," & RS1("tb1_J101209") 'Ａ87
                     OUTSTR = OUTSTR & "," & RS1("tb1_J101309") 'Ａ88
@@ -963,7 +963,7 @@ Partial Public Class FPDCLASSjcsv
                     OUTSTR = OUTSTR & "," & Refer2("JISY08F32C", "J1508", "NENDO='" & RS1("tb1_NENDO") & "' AND " & "TCD" & "=" & RS1("tb1_TCD") & " AND " & "HCD" & "=" & RS1("tb1_HCD")) 'Ａ101
                     OUTSTR = OUTSTR & "," & Refer2("JISY08F32C", "J1509", "NENDO='" & RS1("tb1_NENDO") & "' AND " & "TCD" & "=" & RS1("tb1_TCD") & " AND " & "HCD" & "=" & RS1("tb1_HCD")) 'Ａ102
                     'Insert Start 2021/11/04
-                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb2_J201001")), "", If(RS1("tb2_J201001") <> "", """" & RS1("tb2_J201001") & """", "")) 'Ａ103
+                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb2_J201001")), "", If(RS1("tb2_J201001") <> "", """" & Replace(RS1("tb2_J201001"), """", """""") & """", "")) 'Ａ103
                     OUTSTR = OUTSTR & "," & RS1("tb2_J201101") 'Ａ104
                     OUTSTR = OUTSTR & "," & RS1("tb2_J201201") 'Ａ105
                     OUTSTR = OUTSTR & "," & RS1("tb2_J201301") 'Ａ106
@@ -973,7 +973,7 @@ Partial Public Class FPDCLASSjcsv
                     OUTSTR = OUTSTR & "," & (Fix(Decimal.Parse(RS1("tb2_J201701")) * 10000) / 10000).ToString("0.0000") 'Ａ110
                     OUTSTR = OUTSTR & "," & RS1("tb2_J201801") 'Ａ111
                     OUTSTR = OUTSTR & "," & RS1("tb2_J201901") 'Ａ112
-                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb2_J201002")), "", If(RS1("tb2_J201002") <> "", """" & RS1("tb2_J201002") & """", "")) 'Ａ113
+                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb2_J201002")), "", If(RS1("tb2_J201002") <> "", """" & Replace(RS1("tb2_J201002"), """", """""") & """", "")) 'Ａ113
                     OUTSTR = OUTSTR & "," & RS1("tb2_J201102") 'Ａ114
                     OUTSTR = OUTSTR & "," & RS1("tb2_J201202") 'Ａ115
                     OUTSTR = OUTSTR & "," & RS1("tb2_J201302") 'Ａ116
@@ -983,7 +983,7 @@ Partial Public Class FPDCLASSjcsv
                     OUTSTR = OUTSTR & "," & (Fix(Decimal.Parse(RS1("tb2_J201702")) * 10000) / 10000).ToString("0.0000") 'Ａ120
                     OUTSTR = OUTSTR & "," & RS1("tb2_J201802") 'Ａ121
                     OUTSTR = OUTSTR & "," & RS1("tb2_J201902") 'Ａ122
-                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb2_J201003")), "", If(RS1("tb2_J201003") <> "", """" & RS1("tb2_J201003") & """", "")) 'Ａ123
+                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb2_J201003")), "", If(RS1("tb2_J201003") <> "", """" & Replace(RS1("tb2_J201003"), """", """""") & """", "")) 'Ａ123
                     OUTSTR = OUTSTR & "," & RS1("tb2_J201103") 'Ａ124
                     OUTSTR = OUTSTR & "," & RS1("tb2_J201203") 'Ａ125
                     OUTSTR = OUTSTR & "," & RS1("tb2_J201303") 'Ａ126
@@ -993,7 +993,7 @@ Partial Public Class FPDCLASSjcsv
                     OUTSTR = OUTSTR & "," & (Fix(Decimal.Parse(RS1("tb2_J201703")) * 10000) / 10000).ToString("0.0000") 'Ａ130
                     OUTSTR = OUTSTR & "," & RS1("tb2_J201803") 'Ａ131
                     OUTSTR = OUTSTR & "," & RS1("tb2_J201903") 'Ａ132
-                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb2_J201004")), "", If(RS1("tb2_J201004") <> "", """" & RS1("tb2_J201004") & """", "")) 'Ａ133
+                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb2_J201004")), "", If(RS1("tb2_J201004") <> "", """" & Replace(RS1("tb2_J201004"), """", """""") & """", "")) 'Ａ133
                     OUTSTR = OUTSTR & "," & RS1("tb2_J201104") 'Ａ134
                     OUTSTR = OUTSTR & "," & RS1("tb2_J201204") 'Ａ135
                     OUTSTR = OUTSTR & "," & RS1("tb2_J201304") 'Ａ136
@@ -1003,7 +1003,7 @@ Partial Public Class FPDCLASSjcsv
                     OUTSTR = OUTSTR & "," & (Fix(Decimal.Parse(RS1("tb2_J201704")) * 10000) / 10000).ToString("0.0000") 'Ａ140
                     OUTSTR = OUTSTR & "," & RS1("tb2_J201804") 'Ａ141
                     OUTSTR = OUTSTR & "," & RS1("tb2_J201904") 'Ａ142
-                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb2_J201005")), "", If(RS1("tb2_J201005") <> "", """" & RS1("tb2_J201005") & """", "")) 'Ａ143
+                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb2_J201005")), "", If(RS1("tb2_J201005") <> "", """" & Replace(RS1("tb2_J201005"), """", """""") & """", "")) 'Ａ143
                     OUTSTR = OUTSTR & "," & RS1("tb2_J201105") 'Ａ144
                     OUTSTR = OUTSTR & "," & RS1("tb2_J201205") 'Ａ145
                     OUTSTR = OUTSTR & "," & RS1("tb2_J201305") 'Ａ146
@@ -1013,7 +1013,7 @@ Partial Public Class FPDCLASSjcsv
                     OUTSTR = OUTSTR & "," & (Fix(Decimal.Parse(RS1("tb2_J201705")) * 10000) / 10000).ToString("0.0000") 'Ａ150
                     OUTSTR = OUTSTR & "," & RS1("tb2_J201805") 'Ａ151
                     OUTSTR = OUTSTR & "," & RS1("tb2_J201905") 'Ａ152
-                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb2_J201006")), "", If(RS1("tb2_J201006") <> "", """" & RS1("tb2_J201006") & """", "")) 'Ａ153
+                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb2_J201006")), "", If(RS1("tb2_J201006") <> "", """" & Replace(RS1("tb2_J201006"), """", """""") & """", "")) 'Ａ153
                     OUTSTR = OUTSTR & "," & RS1("tb2_J201106") 'Ａ154
                     OUTSTR = OUTSTR & "," & RS1("tb2_J201206") 'Ａ155
                     OUTSTR = OUTSTR & "," & RS1("tb2_J201306") 'Ａ156
@@ -1023,7 +1023,7 @@ Partial Public Class FPDCLASSjcsv
                     OUTSTR = OUTSTR & "," & (Fix(Decimal.Parse(RS1("tb2_J201706")) * 10000) / 10000).ToString("0.0000") 'Ａ160
                     OUTSTR = OUTSTR & "," & RS1("tb2_J201806") 'Ａ161
                     OUTSTR = OUTSTR & "," & RS1("tb2_J201906") 'Ａ162
-                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb2_J201007")), "", If(RS1("tb2_J201007") <> "", """" & RS1("tb2_J201007") & """", "")) 'Ａ163
+                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb2_J201007")), "", If(RS1("tb2_J201007") <> "", """" & Replace(RS1("tb2_J201007"), """", """""") & """", "")) 'Ａ163
                     OUTSTR = OUTSTR & "," & RS1("tb2_J201107") 'Ａ164
                     OUTSTR = OUTSTR & "," & RS1("tb2_J201207") 'Ａ165
                     OUTSTR = OUTSTR & "," & RS1("tb2_J201307") 'Ａ166
@@ -1033,7 +1033,7 @@ Partial Public Class FPDCLASSjcsv
                     OUTSTR = OUTSTR & "," & (Fix(Decimal.Parse(RS1("tb2_J201707")) * 10000) / 10000).ToString("0.0000") 'Ａ170
                     OUTSTR = OUTSTR & "," & RS1("tb2_J201807") 'Ａ171
                     OUTSTR = OUTSTR & "," & RS1("tb2_J201907") 'Ａ172
-                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb2_J201008")), "", If(RS1("tb2_J201008") <> "", """" & RS1("tb2_J201008") & """", "")) 'Ａ173
+                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb2_J201008")), "", If(RS1("tb2_J201008") <> "", """" & Replace(RS1("tb2_J201008"), """", """""") & """", "")) 'Ａ173
                     OUTSTR = OUTSTR & "," & RS1("tb2_J201108") 'Ａ174
                     OUTSTR = OUTSTR & "," & RS1("tb2_J201208") 'Ａ175
                     OUTSTR = OUTSTR & "," & RS1("tb2_J201308") 'Ａ176
@@ -1043,7 +1043,7 @@ Partial Public Class FPDCLASSjcsv
                     OUTSTR = OUTSTR & "," & (Fix(Decimal.Parse(RS1("tb2_J201708")) * 10000) / 10000).ToString("0.0000") 'Ａ180
                     OUTSTR = OUTSTR & "," & RS1("tb2_J201808") 'Ａ181
                     OUTSTR = OUTSTR & "," & RS1("tb2_J201908") 'Ａ182
-                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb2_J201009")), "", If(RS1("tb2_J201009") <> "", """" & RS1("tb2_J201009") & """", "")) 'Ａ183
+                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb2_J201009")), "", If(RS1("tb2_J201009") <> "", """" & Replace(RS1("tb2_J201009"), """", """""") & """", "")) 'Ａ183
                     OUTSTR = OUTSTR & "," & RS1("tb2_J201109") 'Ａ184
                     OUTSTR = OUTSTR & "," & RS1("tb2_J201209") 'Ａ185
                     OUTSTR = OUTSTR & "," & RS1("tb2_J201309") 'Ａ186
@@ -1065,7 +1065,7 @@ Partial Public Class FPDCLASSjcsv
                     OUTSTR = OUTSTR & "," & Refer2("JISY08F32C", "J2508", "NENDO='" & RS1("tb1_NENDO") & "' AND " & "TCD" & "=" & RS1("tb1_TCD") & " AND " & "HCD" & "=" & RS1("tb1_HCD")) 'Ａ199
                     OUTSTR = OUTSTR & "," & Refer2("JISY08F32C", "J2509", "NENDO='" & RS1("tb1_NENDO") & "' AND " & "TCD" & "=" & RS1("tb1_TCD") & " AND " & "HCD" & "=" & RS1("tb1_HCD")) 'Ａ200
                     'Insert End 2021/11/04
-                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb3_J301001")), "", If(RS1("tb3_J301001") <> "", """" & RS1("tb3_J301001") & """", "")) 'Ａ201
+                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb3_J301001")), "", If(RS1("tb3_J301001") <> "", """" & Replace(RS1("tb3_J301001"), """", """""") & """", "")) 'Ａ201
                     OUTSTR = OUTSTR & "," & RS1("tb3_J301101") 'Ａ202
                     OUTSTR = OUTSTR & "," & RS1("tb3_J301201") 'Ａ203
                     OUTSTR = OUTSTR & "," & RS1("tb3_J301301") 'Ａ204
@@ -1074,7 +1074,7 @@ Partial Public Class FPDCLASSjcsv
                     OUTSTR = OUTSTR & "," & (Fix(Decimal.Parse(RS1("tb3_J301701")) * 10000) / 10000).ToString("0.0000") 'Ａ207
                     OUTSTR = OUTSTR & "," & RS1("tb3_J301801") 'Ａ208
                     OUTSTR = OUTSTR & "," & RS1("tb3_J301901") 'Ａ209
-                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb3_J301002")), "", If(RS1("tb3_J301002") <> "", """" & RS1("tb3_J301002") & """", "")) 'Ａ210
+                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb3_J301002")), "", If(RS1("tb3_J301002") <> "", """" & Replace(RS1("tb3_J301002"), """", """""") & """", "")) 'Ａ210
                     OUTSTR = OUTSTR & "," & RS1("tb3_J301102") 'Ａ211
                     OUTSTR = OUTSTR & "," & RS1("tb3_J301202") 'Ａ212
                     OUTSTR = OUTSTR & "," & RS1("tb3_J301302") 'Ａ213
@@ -1083,7 +1083,7 @@ Partial Public Class FPDCLASSjcsv
                     OUTSTR = OUTSTR & "," & (Fix(Decimal.Parse(RS1("tb3_J301702")) * 10000) / 10000).ToString("0.0000") 'Ａ216
                     OUTSTR = OUTSTR & "," & RS1("tb3_J301802") 'Ａ217
                     OUTSTR = OUTSTR & "," & RS1("tb3_J301902") 'Ａ218
-                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb3_J301003")), "", If(RS1("tb3_J301003") <> "", """" & RS1("tb3_J301003") & """", "")) 'Ａ219
+                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb3_J301003")), "", If(RS1("tb3_J301003") <> "", """" & Replace(RS1("tb3_J301003"), """", """""") & """", "")) 'Ａ219
                     OUTSTR = OUTSTR & "," & RS1("tb3_J301103") 'Ａ220
                     OUTSTR = OUTSTR & "," & RS1("tb3_J301203") 'Ａ221
                     OUTSTR = OUTSTR & "," & RS1("tb3_J301303") 'Ａ222
@@ -1092,7 +1092,7 @@ Partial Public Class FPDCLASSjcsv
                     OUTSTR = OUTSTR & "," & (Fix(Decimal.Parse(RS1("tb3_J301703")) * 10000) / 10000).ToString("0.0000") 'Ａ225
                     OUTSTR = OUTSTR & "," & RS1("tb3_J301803") 'Ａ226
                     OUTSTR = OUTSTR & "," & RS1("tb3_J301903") 'Ａ227
-                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb3_J301004")), "", If(RS1("tb3_J301004") <> "", """" & RS1("tb3_J301004") & """", "")) 'Ａ228
+                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb3_J301004")), "", If(RS1("tb3_J301004") <> "", """" & Replace(RS1("tb3_J301004"), """", """""") & """", "")) 'Ａ228
                     OUTSTR = OUTSTR & "," & RS1("tb3_J301104") 'Ａ229
                     OUTSTR = OUTSTR & "," & RS1("tb3_J301204") 'Ａ230
                     OUTSTR = OUTSTR & "," & RS1("tb3_J301304") 'Ａ231
@@ -1101,7 +1101,7 @@ Partial Public Class FPDCLASSjcsv
                     OUTSTR = OUTSTR & "," & (Fix(Decimal.Parse(RS1("tb3_J301704")) * 10000) / 10000).ToString("0.0000") 'Ａ234
                     OUTSTR = OUTSTR & "," & RS1("tb3_J301804") 'Ａ235
                     OUTSTR = OUTSTR & "," & RS1("tb3_J301904") 'Ａ236
-                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb3_J301005")), "", If(RS1("tb3_J301005") <> "", """" & RS1("tb3_J301005") & """", "")) 'Ａ237
+                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb3_J301005")), "", If(RS1("tb3_J301005") <> "", """" & Replace(RS1("tb3_J301005"), """", """""") & """", "")) 'Ａ237
                     OUTSTR = OUTSTR & "," & RS1("tb3_J301105") 'Ａ238
                     OUTSTR = OUTSTR & "," & RS1("tb3_J301205") 'Ａ239
                     OUTSTR = OUTSTR & "," & RS1("tb3_J301305") 'Ａ240
@@ -1110,7 +1110,7 @@ Partial Public Class FPDCLASSjcsv
                     OUTSTR = OUTSTR & "," & (Fix(Decimal.Parse(RS1("tb3_J301705")) * 10000) / 10000).ToString("0.0000") 'Ａ243
                     OUTSTR = OUTSTR & "," & RS1("tb3_J301805") 'Ａ244
                     OUTSTR = OUTSTR & "," & RS1("tb3_J301905") 'Ａ245
-                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb3_J301006")), "", If(RS1("tb3_J301006") <> "", """" & RS1("tb3_J301006") & """", "")) 'Ａ246
+                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb3_J301006")), "", If(RS1("tb3_J301006") <> "", """" & Replace(RS1("tb3_J301006"), """", """""") & """", "")) 'Ａ246
                     OUTSTR = OUTSTR & "," & RS1("tb3_J301106") 'Ａ247
                     OUTSTR = OUTSTR & "," & RS1("tb3_J301206") 'Ａ248
                     OUTSTR = OUTSTR & "," & RS1("tb3_J301306") 'Ａ249
@@ -1119,7 +1119,7 @@ Partial Public Class FPDCLASSjcsv
                     OUTSTR = OUTSTR & "," & (Fix(Decimal.Parse(RS1("tb3_J301706")) * 10000) / 10000).ToString("0.0000") 'Ａ252
                     OUTSTR = OUTSTR & "," & RS1("tb3_J301806") 'Ａ253
                     OUTSTR = OUTSTR & "," & RS1("tb3_J301906") 'Ａ254
-                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb3_J301007")), "", If(RS1("tb3_J301007") <> "", """" & RS1("tb3_J301007") & """", "")) 'Ａ255
+                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb3_J301007")), "", If(RS1("tb3_J301007") <> "", """" & Replace(RS1("tb3_J301007"), """", """""") & """", "")) 'Ａ255
                     OUTSTR = OUTSTR & "," & RS1("tb3_J301107") 'Ａ256
                     OUTSTR = OUTSTR & "," & RS1("tb3_J301207") 'Ａ257
                     OUTSTR = OUTSTR & "," & RS1("tb3_J301307") 'Ａ258
@@ -1128,7 +1128,7 @@ Partial Public Class FPDCLASSjcsv
                     OUTSTR = OUTSTR & "," & (Fix(Decimal.Parse(RS1("tb3_J301707")) * 10000) / 10000).ToString("0.0000") 'Ａ261
                     OUTSTR = OUTSTR & "," & RS1("tb3_J301807") 'Ａ262
                     OUTSTR = OUTSTR & "," & RS1("tb3_J301907") 'Ａ263
-                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb3_J301008")), "", If(RS1("tb3_J301008") <> "", """" & RS1("tb3_J301008") & """", "")) 'Ａ264
+                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb3_J301008")), "", If(RS1("tb3_J301008") <> "", """" & Replace(RS1("tb3_J301008"), """", """""") & """", "")) 'Ａ264
                     OUTSTR = OUTSTR & "," & RS1("tb3_J301108") 'Ａ265
                     OUTSTR = OUTSTR & "," & RS1("tb3_J301208") 'Ａ266
                     OUTSTR = OUTSTR & "," & RS1("tb3_J301308") 'Ａ267
@@ -1137,7 +1137,7 @@ Partial Public Class FPDCLASSjcsv
                     OUTSTR = OUTSTR & "," & (Fix(Decimal.Parse(RS1("tb3_J301708")) * 10000) / 10000).ToString("0.0000") 'Ａ270
                     OUTSTR = OUTSTR & "," & RS1("tb3_J301808") 'Ａ271
                     OUTSTR = OUTSTR & "," & RS1("tb3_J301908") 'Ａ272
-                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb3_J301009")), "", If(RS1("tb3_J301009") <> "", """" & RS1("tb3_J301009") & """", "")) 'Ａ273
+                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb3_J301009")), "", If(RS1("tb3_J301009") <> "", """" & Replace(RS1("tb3_J301009"), """", """""") & """", "")) 'Ａ273
                     OUTSTR = OUTSTR & "," & RS1("tb3_J301109") 'Ａ274
                     OUTSTR = OUTSTR & "," & RS1("tb3_J301209") 'Ａ275
                     OUTSTR = OUTSTR & "," & RS1("tb3_J301309") 'Ａ276
@@ -1158,7 +1158,7 @@ Partial Public Class FPDCLASSjcsv
                     OUTSTR = OUTSTR & "," & Refer2("JISY08F32C", "J3509", "NENDO='" & RS1("tb1_NENDO") & "' AND " & "TCD" & "=" & RS1("tb1_TCD") & " AND " & "HCD" & "=" & RS1("tb1_HCD")) 'Ａ288
                     ' tb4 follows tb3's nine-value group layout, filling A289 to A369 before its
                     ' JISY08F32C figures.
-                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb4_J401001")), "", If(RS1("tb4_J401001") <> "", """" & RS1("tb4_J401001") & """", "")) 'Ａ289
+                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb4_J401001")), "", If(RS1("tb4_J401001") <> "", """" & Replace(RS1("tb4_J401001"), """", """""") & """", "")) 'Ａ289
                     OUTSTR = OUTSTR & "," & RS1("tb4_J401101") 'Ａ290
                     OUTSTR = OUTSTR & "," & RS1("tb4_J401201") 'Ａ291
                     OUTSTR = OUTSTR & "," & RS1("tb4_J401301") 'Ａ292
@@ -1167,7 +1167,7 @@ Partial Public Class FPDCLASSjcsv
                     OUTSTR = OUTSTR & "," & (Fix(Decimal.Parse(RS1("tb4_J401701")) * 10000) / 10000).ToString("0.0000") 'Ａ295
                     OUTSTR = OUTSTR & "," & RS1("tb4_J401801") 'Ａ296
                     OUTSTR = OUTSTR & "," & RS1("tb4_J401901") 'Ａ297
-                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb4_J401002")), "", If(RS1("tb4_J401002") <> "", """" & RS1("tb4_J401002") & """", "")) 'Ａ298
+                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb4_J401002")), "", If(RS1("tb4_J401002") <> "", """" & Replace(RS1("tb4_J401002"), """", """""") & """", "")) 'Ａ298
                     OUTSTR = OUTSTR & "," & RS1("tb4_J401102") 'Ａ299
                     OUTSTR = OUTSTR & "," & RS1("tb4_J401202") 'Ａ300
                     OUTSTR = OUTSTR & "," & RS1("tb4_J401302") 'Ａ301
@@ -1176,7 +1176,7 @@ Partial Public Class FPDCLASSjcsv
                     OUTSTR = OUTSTR & "," & (Fix(Decimal.Parse(RS1("tb4_J401702")) * 10000) / 10000).ToString("0.0000") 'Ａ304
                     OUTSTR = OUTSTR & "," & RS1("tb4_J401802") 'Ａ305
                     OUTSTR = OUTSTR & "," & RS1("tb4_J401902") 'Ａ306
-                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb4_J401003")), "", If(RS1("tb4_J401003") <> "", """" & RS1("tb4_J401003") & """", "")) 'Ａ307
+                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb4_J401003")), "", If(RS1("tb4_J401003") <> "", """" & Replace(RS1("tb4_J401003"), """", """""") & """", "")) 'Ａ307
                     OUTSTR = OUTSTR & "," & RS1("tb4_J401103") 'Ａ308
                     OUTSTR = OUTSTR & "," & RS1("tb4_J401203") 'Ａ309
                     OUTSTR = OUTSTR & "," & RS1("tb4_J401303") 'Ａ310
@@ -1185,7 +1185,7 @@ Partial Public Class FPDCLASSjcsv
                     OUTSTR = OUTSTR & "," & (Fix(Decimal.Parse(RS1("tb4_J401703")) * 10000) / 10000).ToString("0.0000") 'Ａ313
                     OUTSTR = OUTSTR & "," & RS1("tb4_J401803") 'Ａ314
                     OUTSTR = OUTSTR & "," & RS1("tb4_J401903") 'Ａ315
-                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb4_J401004")), "", If(RS1("tb4_J401004") <> "", """" & RS1("tb4_J401004") & """", "")) 'Ａ316
+                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb4_J401004")), "", If(RS1("tb4_J401004") <> "", """" & Replace(RS1("tb4_J401004"), """", """""") & """", "")) 'Ａ316
                     OUTSTR = OUTSTR & "," & RS1("tb4_J401104") 'Ａ317
                     OUTSTR = OUTSTR & "," & RS1("tb4_J401204") 'Ａ318
                     OUTSTR = OUTSTR & "," & RS1("tb4_J401304") 'Ａ319
@@ -1194,7 +1194,7 @@ Partial Public Class FPDCLASSjcsv
                     OUTSTR = OUTSTR & "," & (Fix(Decimal.Parse(RS1("tb4_J401704")) * 10000) / 10000).ToString("0.0000") 'Ａ322
                     OUTSTR = OUTSTR & "," & RS1("tb4_J401804") 'Ａ323
                     OUTSTR = OUTSTR & "," & RS1("tb4_J401904") 'Ａ324
-                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb4_J401005")), "", If(RS1("tb4_J401005") <> "", """" & RS1("tb4_J401005") & """", "")) 'Ａ325
+                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb4_J401005")), "", If(RS1("tb4_J401005") <> "", """" & Replace(RS1("tb4_J401005"), """", """""") & """", "")) 'Ａ325
                     OUTSTR = OUTSTR & "," & RS1("tb4_J401105") 'Ａ326
                     OUTSTR = OUTSTR & "," & RS1("tb4_J401205") 'Ａ327
                     OUTSTR = OUTSTR & "," & RS1("tb4_J401305") 'Ａ328
@@ -1203,7 +1203,7 @@ Partial Public Class FPDCLASSjcsv
                     OUTSTR = OUTSTR & "," & (Fix(Decimal.Parse(RS1("tb4_J401705")) * 10000) / 10000).ToString("0.0000") 'Ａ331
                     OUTSTR = OUTSTR & "," & RS1("tb4_J401805") 'Ａ332
                     OUTSTR = OUTSTR & "," & RS1("tb4_J401905") 'Ａ333
-                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb4_J401006")), "", If(RS1("tb4_J401006") <> "", """" & RS1("tb4_J401006") & """", "")) 'Ａ334
+                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb4_J401006")), "", If(RS1("tb4_J401006") <> "", """" & Replace(RS1("tb4_J401006"), """", """""") & """", "")) 'Ａ334
                     OUTSTR = OUTSTR & "," & RS1("tb4_J401106") 'Ａ335
                     OUTSTR = OUTSTR & "," & RS1("tb4_J401206") 'Ａ336
                     OUTSTR = OUTSTR & "," & RS1("tb4_J401306") 'Ａ337
@@ -1212,7 +1212,7 @@ Partial Public Class FPDCLASSjcsv
                     OUTSTR = OUTSTR & "," & (Fix(Decimal.Parse(RS1("tb4_J401706")) * 10000) / 10000).ToString("0.0000") 'Ａ340
                     OUTSTR = OUTSTR & "," & RS1("tb4_J401806") 'Ａ341
                     OUTSTR = OUTSTR & "," & RS1("tb4_J401906") 'Ａ342
-                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb4_J401007")), "", If(RS1("tb4_J401007") <> "", """" & RS1("tb4_J401007") & """", "")) 'Ａ343
+                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb4_J401007")), "", If(RS1("tb4_J401007") <> "", """" & Replace(RS1("tb4_J401007"), """", """""") & """", "")) 'Ａ343
                     OUTSTR = OUTSTR & "," & RS1("tb4_J401107") 'Ａ344
                     OUTSTR = OUTSTR & "," & RS1("tb4_J401207") 'Ａ345
                     OUTSTR = OUTSTR & "," & RS1("tb4_J401307") 'Ａ346
@@ -1221,7 +1221,7 @@ Partial Public Class FPDCLASSjcsv
                     OUTSTR = OUTSTR & "," & (Fix(Decimal.Parse(RS1("tb4_J401707")) * 10000) / 10000).ToString("0.0000") 'Ａ349
                     OUTSTR = OUTSTR & "," & RS1("tb4_J401807") 'Ａ350
                     OUTSTR = OUTSTR & "," & RS1("tb4_J401907") 'Ａ351
-                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb4_J401008")), "", If(RS1("tb4_J401008") <> "", """" & RS1("tb4_J401008") & """", "")) 'Ａ352
+                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb4_J401008")), "", If(RS1("tb4_J401008") <> "", """" & Replace(RS1("tb4_J401008"), """", """""") & """", "")) 'Ａ352
                     OUTSTR = OUTSTR & "," & RS1("tb4_J401108") 'Ａ353
                     OUTSTR = OUTSTR & "," & RS1("tb4_J401208") 'Ａ354
                     OUTSTR = OUTSTR & "," & RS1("tb4_J401308") 'Ａ355
@@ -1230,7 +1230,7 @@ Partial Public Class FPDCLASSjcsv
                     OUTSTR = OUTSTR & "," & (Fix(Decimal.Parse(RS1("tb4_J401708")) * 10000) / 10000).ToString("0.0000") 'Ａ358
                     OUTSTR = OUTSTR & "," & RS1("tb4_J401808") 'Ａ359
                     OUTSTR = OUTSTR & "," & RS1("tb4_J401908") 'Ａ360
-                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb4_J401009")), "", If(RS1("tb4_J401009") <> "", """" & RS1("tb4_J401009") & """", "")) 'Ａ361
+                    OUTSTR = OUTSTR & "," & If(IsDBNull(RS1("tb4_J401009")), "", If(RS1("tb4_J401009") <> "", """" & Replace(RS1("tb4_J401009"), """", """""") & """", "")) 'Ａ361
                     OUTSTR = OUTSTR & "," & RS1("tb4_J401109") 'Ａ362
                     OUTSTR = OUTSTR & "," & RS1("tb4_J401209") 'Ａ363
                     OUTSTR = OUTSTR & "," & RS1("tb4_J401309") 'Ａ364

@@ -331,7 +331,7 @@ Partial Public Class FPDCLASSjcsv
                     OUTbuf = OUTbuf & "," & Val(DR("tb1_HCD")).ToString("000")
 
                     ''保険名称
-                    OUTbuf = OUTbuf & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & DR("tb1_TCD") & " AND " & "HCD" & "=" & DR("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & DR("tb1_TCD") & " AND " & "HCD" & "=" & DR("tb1_HCD")) & """", "")
+                    OUTbuf = OUTbuf & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & DR("tb1_TCD") & " AND " & "HCD" & "=" & DR("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & DR("tb1_TCD") & " AND " & "HCD" & "=" & DR("tb1_HCD")), """", """""") & """", "")
 
                     ' Truncates toward zero to 8 decimal places instead of rounding. For example,
                     ' 0.123456789 becomes 0.12345678 and -0.123456789 becomes -0.12345678. The

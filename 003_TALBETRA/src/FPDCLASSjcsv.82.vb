@@ -830,7 +830,7 @@ Partial Public Class FPDCLASSjcsv
                     ' runs twice with the same criteria, once to test and once to write, so any
                     ' change to one criteria string must be made to both. An empty name leaves the
                     ' field empty and unquoted.
-                    wt = wt & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & DR("tb1_TCD") & " AND " & "HCD" & "=" & DR("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & DR("tb1_TCD") & " AND " & "HCD" & "=" & DR("tb1_HCD")) & """", "")   '保険者名 
+                    wt = wt & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & DR("tb1_TCD") & " AND " & "HCD" & "=" & DR("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & DR("tb1_TCD") & " AND " & "HCD" & "=" & DR("tb1_HCD")), """", """""") & """", "")   '保険者名 
                     ' The value is cut, not rounded, to eight decimals. For example, 1.234567891
                     ' times 100000000 is 123456789.1, Fix drops the .1, and the output is
                     ' 1.23456789. A whole number prints with eight zeros, as in 3.00000000. An
@@ -842,7 +842,7 @@ Partial Public Class FPDCLASSjcsv
                     ' empty value both give an empty, unquoted field. The other fields of the
                     ' group are written as they come, unquoted, so the row stays aligned only
                     ' while those values contain no comma.
-                    wt = wt & "," & If(IsDBNull(DR("tb1_J101001")) = True, "", If(DR("tb1_J101001") <> "", """" & DR("tb1_J101001") & """", "")) '保険給付費（あんまマッサージ指圧)件数 
+                    wt = wt & "," & If(IsDBNull(DR("tb1_J101001")) = True, "", If(DR("tb1_J101001") <> "", """" & Replace(DR("tb1_J101001"), """", """""") & """", "")) '保険給付費（あんまマッサージ指圧)件数 
                     wt = wt & "," & DR("tb1_J101101")      '保険給付費（あんまマッサージ指圧)日数 
                     wt = wt & "," & DR("tb1_J101201")      '保険給付費（あんまマッサージ指圧)実日数 
                     wt = wt & "," & DR("tb1_J101301")      '保険給付費（あんまマッサージ指圧)点数 
@@ -860,7 +860,7 @@ Partial Public Class FPDCLASSjcsv
                     ' Each tb1 group has ten fields: the quoted first field, six raw values, the
                     ' rate and two more raw values. Group g starts at column 5 + 10(g−1), so this
                     ' second group starts at column 15.
-                    wt = wt & "," & If(IsDBNull(DR("tb1_J101002")) = True, "", If(DR("tb1_J101002") <> "", """" & DR("tb1_J101002") & """", "")) '保険給付費（柔道整復師)件数 
+                    wt = wt & "," & If(IsDBNull(DR("tb1_J101002")) = True, "", If(DR("tb1_J101002") <> "", """" & Replace(DR("tb1_J101002"), """", """""") & """", "")) '保険給付費（柔道整復師)件数 
                     wt = wt & "," & DR("tb1_J101102")      '保険給付費（柔道整復師)日数 
                     wt = wt & "," & DR("tb1_J101202")      '保険給付費（柔道整復師)実日数 
                     wt = wt & "," & DR("tb1_J101302")      '保険給付費（柔道整復師)点数 
@@ -870,7 +870,7 @@ Partial Public Class FPDCLASSjcsv
                     wt = wt & "," & (Fix(Decimal.Parse(DR("tb1_J101702")) * 10000) / 10000).ToString("0.0000")   '保険給付費（柔道整復師)负担率 
                     wt = wt & "," & DR("tb1_J101802")      '保険給付費（柔道整復師)本人給付割合 
                     wt = wt & "," & DR("tb1_J101902")      '保険給付費（柔道整復師)家族給付割合 
-                    wt = wt & "," & If(IsDBNull(DR("tb1_J101003")) = True, "", If(DR("tb1_J101003") <> "", """" & DR("tb1_J101003") & """", "")) '保険給付費（鍼灸)件数 
+                    wt = wt & "," & If(IsDBNull(DR("tb1_J101003")) = True, "", If(DR("tb1_J101003") <> "", """" & Replace(DR("tb1_J101003"), """", """""") & """", "")) '保険給付費（鍼灸)件数 
                     wt = wt & "," & DR("tb1_J101103")      '保険給付費（鍼灸)日数 
                     wt = wt & "," & DR("tb1_J101203")      '保険給付費（鍼灸)実日数 
                     wt = wt & "," & DR("tb1_J101303")      '保険給付費（鍼灸)点数 
@@ -880,7 +880,7 @@ Partial Public Class FPDCLASSjcsv
                     wt = wt & "," & (Fix(Decimal.Parse(DR("tb1_J101703")) * 10000) / 10000).ToString("0.0000")   '保険給付費（鍼灸)负担率 
                     wt = wt & "," & DR("tb1_J101803")      '保険給付費（鍼灸)本人給付割合 
                     wt = wt & "," & DR("tb1_J101903")      '保険給付費（鍼灸)家族給付割合 
-                    wt = wt & "," & If(IsDBNull(DR("tb1_J101004")) = True, "", If(DR("tb1_J101004") <> "", """" & DR("tb1_J101004") & """", "")) '保険給付費（その他の理学療法）件数 
+                    wt = wt & "," & If(IsDBNull(DR("tb1_J101004")) = True, "", If(DR("tb1_J101004") <> "", """" & Replace(DR("tb1_J101004"), """", """""") & """", "")) '保険給付費（その他の理学療法）件数 
                     wt = wt & "," & DR("tb1_J101104")      '保険給付費（その他の理学療法）日数 
                     wt = wt & "," & DR("tb1_J101204")      '保険給付費（その他の理学療法）実日数 
                     wt = wt & "," & DR("tb1_J101304")      '保険給付費（その他の理学療法）点数 
@@ -890,7 +890,7 @@ Partial Public Class FPDCLASSjcsv
                     wt = wt & "," & (Fix(Decimal.Parse(DR("tb1_J101704")) * 10000) / 10000).ToString("0.0000")   '保険給付費（その他の理学療法）负担率 
                     wt = wt & "," & DR("tb1_J101804")      '保険給付費（その他の理学療法）本人給付割合 
                     wt = wt & "," & DR("tb1_J101904")      '保険給付費（その他の理学療法）家族給付割合 
-                    wt = wt & "," & If(IsDBNull(DR("tb1_J101005")) = True, "", If(DR("tb1_J101005") <> "", """" & DR("tb1_J101005") & """", "")) '保険給付費（はり及び灸)件数 
+                    wt = wt & "," & If(IsDBNull(DR("tb1_J101005")) = True, "", If(DR("tb1_J101005") <> "", """" & Replace(DR("tb1_J101005"), """", """""") & """", "")) '保険給付費（はり及び灸)件数 
                     wt = wt & "," & DR("tb1_J101105")      '保険給付費（はり及び灸)日数 
                     wt = wt & "," & DR("tb1_J101205")      '保険給付費（はり及び灸)実日数 
                     wt = wt & "," & DR("tb1_J101305")      '保険給付費（はり及び灸)点数 
@@ -900,7 +900,7 @@ Partial Public Class FPDCLASSjcsv
                     wt = wt & "," & (Fix(Decimal.Parse(DR("tb1_J101705")) * 10000) / 10000).ToString("0.0000")   '保険給付費（はり及び灸)负担率 
                     wt = wt & "," & DR("tb1_J101805")      '保険給付費（はり及び灸)本人給付割合 
                     wt = wt & "," & DR("tb1_J101905")      '保険給付費（はり及び灸)家族給付割合 
-                    wt = wt & "," & If(IsDBNull(DR("tb1_J101006")) = True, "", If(DR("tb1_J101006") <> "", """" & DR("tb1_J101006") & """", "")) '保険給付費（電気及びマッサージ類似療法）件数 
+                    wt = wt & "," & If(IsDBNull(DR("tb1_J101006")) = True, "", If(DR("tb1_J101006") <> "", """" & Replace(DR("tb1_J101006"), """", """""") & """", "")) '保険給付費（電気及びマッサージ類似療法）件数 
                     wt = wt & "," & DR("tb1_J101106")      '保険給付費（電気及びマッサージ類似療法）日数 
                     wt = wt & "," & DR("tb1_J101206")      '保険給付費（電気及びマッサージ類似療法）実日数 
                     wt = wt & "," & DR("tb1_J101306")      '保険給付費（電気及びマッサージ類似療法）点数 
@@ -910,7 +910,7 @@ Partial Public Class FPDCLASSjcsv
                     wt = wt & "," & (Fix(Decimal.Parse(DR("tb1_J101706")) * 10000) / 10000).ToString("0.0000")   '保険給付費（電気及びマッサージ類似療法）负担率 
                     wt = wt & "," & DR("tb1_J101806")      '保険給付費（電気及びマッサージ類似療法）本人給付割合 
                     wt = wt & "," & DR("tb1_J101906")      '保険給付費（電気及びマッサージ類似療法）家族給付割合 
-                    wt = wt & "," & If(IsDBNull(DR("tb1_J101007")) = True, "", If(DR("tb1_J101007") <> "", """" & DR("tb1_J101007") & """", "")) '保険給付費（温熱療法）件数 
+                    wt = wt & "," & If(IsDBNull(DR("tb1_J101007")) = True, "", If(DR("tb1_J101007") <> "", """" & Replace(DR("tb1_J101007"), """", """""") & """", "")) '保険給付費（温熱療法）件数 
                     wt = wt & "," & DR("tb1_J101107")      '保険給付費（温熱療法）日数 
                     wt = wt & "," & DR("tb1_J101207")      '保険給付費（温熱療法）実日数 
                     wt = wt & "," & DR("tb1_J101307")      '保険給付費（温熱療法）点数 
@@ -920,7 +920,7 @@ Partial Public Class FPDCLASSjcsv
                     wt = wt & "," & (Fix(Decimal.Parse(DR("tb1_J101707")) * 10000) / 10000).ToString("0.0000")   '保険給付費（温熱療法）负担率 
                     wt = wt & "," & DR("tb1_J101807")      '保険給付費（温熱療法）本人給付割合 
                     wt = wt & "," & DR("tb1_J101907")      '保険給付費（温熱療法）家族給付割合 
-                    wt = wt & "," & If(IsDBNull(DR("tb1_J101008")) = True, "", If(DR("tb1_J101008") <> "", """" & DR("tb1_J101008") & """", "")) '保険給付費（現金給付　昭和１６年４月以前出産）件数 
+                    wt = wt & "," & If(IsDBNull(DR("tb1_J101008")) = True, "", If(DR("tb1_J101008") <> "", """" & Replace(DR("tb1_J101008"), """", """""") & """", "")) '保険給付費（現金給付　昭和１６年４月以前出産）件数 
                     wt = wt & "," & DR("tb1_J101108")      '保険給付費（現金給付　昭和１６年４月以前出産）日数 
                     wt = wt & "," & DR("tb1_J101208")      '保険給付費（現金給付　昭和１６年４月以前出産）実日数 
                     wt = wt & "," & DR("tb1_J101308")      '保険給付費（現金給付　昭和１６年４月以前出産）点数 
@@ -930,7 +930,7 @@ Partial Public Class FPDCLASSjcsv
                     wt = wt & "," & (Fix(Decimal.Parse(DR("tb1_J101708")) * 10000) / 10000).ToString("0.0000")   '保険給付費（現金給付　昭和１６年４月以前出産）负担率 
                     wt = wt & "," & DR("tb1_J101808")      '保険給付費（現金給付　昭和１６年４月以前出産）本人給付割合 
                     wt = wt & "," & DR("tb1_J101908")      '保険給付費（現金給付　昭和１６年４月以前出産）家族給付割合 
-                    wt = wt & "," & If(IsDBNull(DR("tb1_J101009")) = True, "", If(DR("tb1_J101009") <> "", """" & DR("tb1_J101009") & """", "")) '保険給付費（現金給付　業務上外の明らかでない者）件数 
+                    wt = wt & "," & If(IsDBNull(DR("tb1_J101009")) = True, "", If(DR("tb1_J101009") <> "", """" & Replace(DR("tb1_J101009"), """", """""") & """", "")) '保険給付費（現金給付　業務上外の明らかでない者）件数 
                     wt = wt & "," & DR("tb1_J101109")      '保険給付費（現金給付　業務上外の明らかでない者）日数 
                     wt = wt & "," & DR("tb1_J101209")      '保険給付費（現金給付　業務上外の明らかでない者）実日数 
                     wt = wt & "," & DR("tb1_J101309")      '保険給付費（現金給付　業務上外の明らかでない者）点数 
@@ -955,7 +955,7 @@ Partial Public Class FPDCLASSjcsv
                     wt = wt & "," & CStr(Refer2("JISY08F32D", "J1509", "NENDO='" & DR("tb1_NENDO") & "' AND " & "TCD" & "=" & DR("tb1_TCD") & " AND " & "HCD" & "=" & DR("tb1_HCD")))   '訪問看護療養費负担率 
                     ' The tb2 block fills columns 103 to 192 with the same ten-field groups as
                     ' tb1. Group g starts at column 103 + 10(g−1).
-                    wt = wt & "," & If(IsDBNull(DR("tb2_J201001")) = True, "", If(DR("tb2_J201001") <> "", """" & DR("tb2_J201001") & """", "")) '療養費　療養費件数 
+                    wt = wt & "," & If(IsDBNull(DR("tb2_J201001")) = True, "", If(DR("tb2_J201001") <> "", """" & Replace(DR("tb2_J201001"), """", """""") & """", "")) '療養費　療養費件数 
                     wt = wt & "," & DR("tb2_J201101")      '療養費　療養費日数 
                     wt = wt & "," & DR("tb2_J201201")      '療養費　療養費実日数 
                     wt = wt & "," & DR("tb2_J201301")      '療養費　療養費点数 
@@ -967,7 +967,7 @@ Partial Public Class FPDCLASSjcsv
                     wt = wt & "," & (Fix(Decimal.Parse(DR("tb2_J201701")) * 10000) / 10000).ToString("0.0000")   '療養費　療養費负担率 
                     wt = wt & "," & DR("tb2_J201801")      '療養費　療養費本人給付割合 
                     wt = wt & "," & DR("tb2_J201901")      '療養費　療養費家族給付割合 
-                    wt = wt & "," & If(IsDBNull(DR("tb2_J201002")) = True, "", If(DR("tb2_J201002") <> "", """" & DR("tb2_J201002") & """", "")) '療養費　特別療養費件数 
+                    wt = wt & "," & If(IsDBNull(DR("tb2_J201002")) = True, "", If(DR("tb2_J201002") <> "", """" & Replace(DR("tb2_J201002"), """", """""") & """", "")) '療養費　特別療養費件数 
                     wt = wt & "," & DR("tb2_J201102")      '療養費　特別療養費日数 
                     wt = wt & "," & DR("tb2_J201202")      '療養費　特別療養費実日数 
                     wt = wt & "," & DR("tb2_J201302")      '療養費　特別療養費点数 
@@ -977,7 +977,7 @@ Partial Public Class FPDCLASSjcsv
                     wt = wt & "," & (Fix(Decimal.Parse(DR("tb2_J201702")) * 10000) / 10000).ToString("0.0000")   '療養費　特別療養費负担率 
                     wt = wt & "," & DR("tb2_J201802")      '療養費　特別療養費本人給付割合 
                     wt = wt & "," & DR("tb2_J201902")      '療養費　特別療養費家族給付割合 
-                    wt = wt & "," & If(IsDBNull(DR("tb2_J201003")) = True, "", If(DR("tb2_J201003") <> "", """" & DR("tb2_J201003") & """", "")) '療養費　装具の購入費件数 
+                    wt = wt & "," & If(IsDBNull(DR("tb2_J201003")) = True, "", If(DR("tb2_J201003") <> "", """" & Replace(DR("tb2_J201003"), """", """""") & """", "")) '療養費　装具の購入費件数 
                     wt = wt & "," & DR("tb2_J201103")      '療養費　装具の購入費日数 
                     wt = wt & "," & DR("tb2_J201203")      '療養費　装具の購入費実日数 
                     wt = wt & "," & DR("tb2_J201303")      '療養費　装具の購入費点数 
@@ -987,7 +987,7 @@ Partial Public Class FPDCLASSjcsv
                     wt = wt & "," & (Fix(Decimal.Parse(DR("tb2_J201703")) * 10000) / 10000).ToString("0.0000")   '療養費　装具の購入費负担率 
                     wt = wt & "," & DR("tb2_J201803")      '療養費　装具の購入費本人給付割合 
                     wt = wt & "," & DR("tb2_J201903")      '療養費　装具の購入費家族給付割合 
-                    wt = wt & "," & If(IsDBNull(DR("tb2_J201004")) = True, "", If(DR("tb2_J201004") <> "", """" & DR("tb2_J201004") & """", "")) '療養費　補装具の購入費件数 
+                    wt = wt & "," & If(IsDBNull(DR("tb2_J201004")) = True, "", If(DR("tb2_J201004") <> "", """" & Replace(DR("tb2_J201004"), """", """""") & """", "")) '療養費　補装具の購入費件数 
                     wt = wt & "," & DR("tb2_J201104")      '療養費　補装具の購入費日数 
                     wt = wt & "," & DR("tb2_J201204")      '療養費　補装具の購入費実日数 
                     wt = wt & "," & DR("tb2_J201304")      '療養費　補装具の購入費点数 
@@ -997,7 +997,7 @@ Partial Public Class FPDCLASSjcsv
                     wt = wt & "," & (Fix(Decimal.Parse(DR("tb2_J201704")) * 10000) / 10000).ToString("0.0000")   '療養費　補装具の購入費负担率 
                     wt = wt & "," & DR("tb2_J201804")      '療養費　補装具の購入費本人給付割合 
                     wt = wt & "," & DR("tb2_J201904")      '療養費　補装具の購入費家族給付割合 
-                    wt = wt & "," & If(IsDBNull(DR("tb2_J201005")) = True, "", If(DR("tb2_J201005") <> "", """" & DR("tb2_J201005") & """", "")) '療養費　治療用装具の購入費件数 
+                    wt = wt & "," & If(IsDBNull(DR("tb2_J201005")) = True, "", If(DR("tb2_J201005") <> "", """" & Replace(DR("tb2_J201005"), """", """""") & """", "")) '療養費　治療用装具の購入費件数 
                     wt = wt & "," & DR("tb2_J201105")      '療養費　治療用装具の購入費日数 
                     wt = wt & "," & DR("tb2_J201205")      '療養費　治療用装具の購入費実日数 
                     wt = wt & "," & DR("tb2_J201305")      '療養費　治療用装具の購入費点数 
@@ -1007,7 +1007,7 @@ Partial Public Class FPDCLASSjcsv
                     wt = wt & "," & (Fix(Decimal.Parse(DR("tb2_J201705")) * 10000) / 10000).ToString("0.0000")   '療養費　治療用装具の購入費负担率 
                     wt = wt & "," & DR("tb2_J201805")      '療養費　治療用装具の購入費本人給付割合 
                     wt = wt & "," & DR("tb2_J201905")      '療養費　治療用装具の購入費家族給付割合 
-                    wt = wt & "," & If(IsDBNull(DR("tb2_J201006")) = True, "", If(DR("tb2_J201006") <> "", """" & DR("tb2_J201006") & """", "")) '療養費　移送費件数 
+                    wt = wt & "," & If(IsDBNull(DR("tb2_J201006")) = True, "", If(DR("tb2_J201006") <> "", """" & Replace(DR("tb2_J201006"), """", """""") & """", "")) '療養費　移送費件数 
                     wt = wt & "," & DR("tb2_J201106")      '療養費　移送費日数 
                     wt = wt & "," & DR("tb2_J201206")      '療養費　移送費実日数 
                     wt = wt & "," & DR("tb2_J201306")      '療養費　移送費点数 
@@ -1017,7 +1017,7 @@ Partial Public Class FPDCLASSjcsv
                     wt = wt & "," & (Fix(Decimal.Parse(DR("tb2_J201706")) * 10000) / 10000).ToString("0.0000")   '療養費　移送費负担率 
                     wt = wt & "," & DR("tb2_J201806")      '療養費　移送費本人給付割合 
                     wt = wt & "," & DR("tb2_J201906")      '療養費　移送費家族給付割合 
-                    wt = wt & "," & If(IsDBNull(DR("tb2_J201007")) = True, "", If(DR("tb2_J201007") <> "", """" & DR("tb2_J201007") & """", "")) '療養費　療養費（現金給付　昭和１６年４月以前出産）件数 
+                    wt = wt & "," & If(IsDBNull(DR("tb2_J201007")) = True, "", If(DR("tb2_J201007") <> "", """" & Replace(DR("tb2_J201007"), """", """""") & """", "")) '療養費　療養費（現金給付　昭和１６年４月以前出産）件数 
                     wt = wt & "," & DR("tb2_J201107")      '療養費　療養費（現金給付　昭和１６年４月以前出産）日数 
                     wt = wt & "," & DR("tb2_J201207")      '療養費　療養費（現金給付　昭和１６年４月以前出産）実日数 
                     wt = wt & "," & DR("tb2_J201307")      '療養費　療養費（現金給付　昭和１６年４月以前出産）点数 
@@ -1027,7 +1027,7 @@ Partial Public Class FPDCLASSjcsv
                     wt = wt & "," & (Fix(Decimal.Parse(DR("tb2_J201707")) * 10000) / 10000).ToString("0.0000")   '療養費　療養費（現金給付　昭和１６年４月以前出産）负担率 
                     wt = wt & "," & DR("tb2_J201807")      '療養費　療養費（現金給付　昭和１６年４月以前出産）本人給付割合 
                     wt = wt & "," & DR("tb2_J201907")      '療養費　療養費（現金給付　昭和１６年４月以前出産）家族給付割合 
-                    wt = wt & "," & If(IsDBNull(DR("tb2_J201008")) = True, "", If(DR("tb2_J201008") <> "", """" & DR("tb2_J201008") & """", "")) '療養費　療養費（現金給付　業務上外の明らかでない者）件数 
+                    wt = wt & "," & If(IsDBNull(DR("tb2_J201008")) = True, "", If(DR("tb2_J201008") <> "", """" & Replace(DR("tb2_J201008"), """", """""") & """", "")) '療養費　療養費（現金給付　業務上外の明らかでない者）件数 
                     wt = wt & "," & DR("tb2_J201108")      '療養費　療養費（現金給付　業務上外の明らかでない者）日数 
                     wt = wt & "," & DR("tb2_J201208")      '療養費　療養費（現金給付　業務上外の明らかでない者）実日数 
                     wt = wt & "," & DR("tb2_J201308")      '療養費　療養費（現金給付　業務上外の明らかでない者）点数 
@@ -1037,7 +1037,7 @@ Partial Public Class FPDCLASSjcsv
                     wt = wt & "," & (Fix(Decimal.Parse(DR("tb2_J201708")) * 10000) / 10000).ToString("0.0000")   '療養費　療養費（現金給付　業務上外の明らかでない者）负担率 
                     wt = wt & "," & DR("tb2_J201808")      '療養費　療養費（現金給付　業務上外の明らかでない者）本人給付割合 
                     wt = wt & "," & DR("tb2_J201908")      '療養費　療養費（現金給付　業務上外の明らかでない者）家族給付割合 
-                    wt = wt & "," & If(IsDBNull(DR("tb2_J201009")) = True, "", If(DR("tb2_J201009") <> "", """" & DR("tb2_J201009") & """", "")) '療養費　療養費（現金給付　出産一時金）件数 
+                    wt = wt & "," & If(IsDBNull(DR("tb2_J201009")) = True, "", If(DR("tb2_J201009") <> "", """" & Replace(DR("tb2_J201009"), """", """""") & """", "")) '療養費　療養費（現金給付　出産一時金）件数 
                     wt = wt & "," & DR("tb2_J201109")      '療養費　療養費（現金給付　出産一時金）日数 
                     wt = wt & "," & DR("tb2_J201209")      '療養費　療養費（現金給付　出産一時金）実日数 
                     wt = wt & "," & DR("tb2_J201309")      '療養費　療養費（現金給付　出産一時金）点数 
@@ -1059,7 +1059,7 @@ Partial Public Class FPDCLASSjcsv
                     wt = wt & "," & CStr(Refer2("JISY08F32D", "J2509", "NENDO='" & DR("tb1_NENDO") & "' AND " & "TCD" & "=" & DR("tb1_TCD") & " AND " & "HCD" & "=" & DR("tb1_HCD")))   '高額療養費　自己負担限度額超过负担率 
                     ' From here the groups hold nine fields, and the rate is seventh instead of
                     ' eighth. Group g starts at column 201 + 9(g−1), so group 3 starts at 219.
-                    wt = wt & "," & If(IsDBNull(DR("tb3_J301001")) = True, "", If(DR("tb3_J301001") <> "", """" & DR("tb3_J301001") & """", "")) '高額療養費　多数回負担額超過件数 
+                    wt = wt & "," & If(IsDBNull(DR("tb3_J301001")) = True, "", If(DR("tb3_J301001") <> "", """" & Replace(DR("tb3_J301001"), """", """""") & """", "")) '高額療養費　多数回負担額超過件数 
                     wt = wt & "," & DR("tb3_J301101")      '高額療養費　多数回負担額超過日数 
                     wt = wt & "," & DR("tb3_J301201")      '高額療養費　多数回負担額超過実日数 
                     wt = wt & "," & DR("tb3_J301301")      '高額療養費　多数回負担額超過点数 
@@ -1068,7 +1068,7 @@ Partial Public Class FPDCLASSjcsv
                     wt = wt & "," & (Fix(Decimal.Parse(DR("tb3_J301701")) * 10000) / 10000).ToString("0.0000")   '高額療養費　多数回負担額超過负担率 
                     wt = wt & "," & DR("tb3_J301801")      '高額療養費　多数回負担額超過本人給付割合 
                     wt = wt & "," & DR("tb3_J301901")      '高額療養費　多数回負担額超過家族給付割合 
-                    wt = wt & "," & If(IsDBNull(DR("tb3_J301002")) = True, "", If(DR("tb3_J301002") <> "", """" & DR("tb3_J301002") & """", "")) '高額療養費　高額患者負担金算定低区分I件数 
+                    wt = wt & "," & If(IsDBNull(DR("tb3_J301002")) = True, "", If(DR("tb3_J301002") <> "", """" & Replace(DR("tb3_J301002"), """", """""") & """", "")) '高額療養費　高額患者負担金算定低区分I件数 
                     wt = wt & "," & DR("tb3_J301102")      '高額療養費　高額患者負担金算定低区分I日数 
                     wt = wt & "," & DR("tb3_J301202")      '高額療養費　高額患者負担金算定低区分I実日数 
                     wt = wt & "," & DR("tb3_J301302")      '高額療養費　高額患者負担金算定低区分I点数 
@@ -1077,7 +1077,7 @@ Partial Public Class FPDCLASSjcsv
                     wt = wt & "," & (Fix(Decimal.Parse(DR("tb3_J301702")) * 10000) / 10000).ToString("0.0000")   '高額療養費　高額患者負担金算定低区分I负担率 
                     wt = wt & "," & DR("tb3_J301802")      '高額療養費　高額患者負担金算定低区分I本人給付割合 
                     wt = wt & "," & DR("tb3_J301902")      '高額療養費　高額患者負担金算定低区分I家族給付割合 
-                    wt = wt & "," & If(IsDBNull(DR("tb3_J301003")) = True, "", If(DR("tb3_J301003") <> "", """" & DR("tb3_J301003") & """", "")) '高額療養費　高額患者負担金算定低区分II件数 
+                    wt = wt & "," & If(IsDBNull(DR("tb3_J301003")) = True, "", If(DR("tb3_J301003") <> "", """" & Replace(DR("tb3_J301003"), """", """""") & """", "")) '高額療養費　高額患者負担金算定低区分II件数 
                     wt = wt & "," & DR("tb3_J301103")      '高額療養費　高額患者負担金算定低区分II日数 
                     wt = wt & "," & DR("tb3_J301203")      '高額療養費　高額患者負担金算定低区分II実日数 
                     wt = wt & "," & DR("tb3_J301303")      '高額療養費　高額患者負担金算定低区分II点数 
@@ -1086,7 +1086,7 @@ Partial Public Class FPDCLASSjcsv
                     wt = wt & "," & (Fix(Decimal.Parse(DR("tb3_J301703")) * 10000) / 10000).ToString("0.0000")   '高額療養費　高額患者負担金算定低区分II负担率 
                     wt = wt & "," & DR("tb3_J301803")      '高額療養費　高額患者負担金算定低区分II本人給付割合 
                     wt = wt & "," & DR("tb3_J301903")      '高額療養費　高額患者負担金算定低区分II家族給付割合 
-                    wt = wt & "," & If(IsDBNull(DR("tb3_J301004")) = True, "", If(DR("tb3_J301004") <> "", """" & DR("tb3_J301004") & """", "")) '高額療養費　高額患者負担金算定中間所得者　件数 
+                    wt = wt & "," & If(IsDBNull(DR("tb3_J301004")) = True, "", If(DR("tb3_J301004") <> "", """" & Replace(DR("tb3_J301004"), """", """""") & """", "")) '高額療養費　高額患者負担金算定中間所得者　件数 
                     wt = wt & "," & DR("tb3_J301104")      '高額療養費　高額患者負担金算定中間所得者　日数 
                     wt = wt & "," & DR("tb3_J301204")      '高額療養費　高額患者負担金算定中間所得者　実日数 
                     wt = wt & "," & DR("tb3_J301304")      '高額療養費　高額患者負担金算定中間所得者　点数 
@@ -1095,7 +1095,7 @@ Partial Public Class FPDCLASSjcsv
                     wt = wt & "," & (Fix(Decimal.Parse(DR("tb3_J301704")) * 10000) / 10000).ToString("0.0000")   '高額療養費　高額患者負担金算定中間所得者　负担率 
                     wt = wt & "," & DR("tb3_J301804")      '高額療養費　高額患者負担金算定中間所得者　本人給付割合 
                     wt = wt & "," & DR("tb3_J301904")      '高額療養費　高額患者負担金算定中間所得者　家族給付割合 
-                    wt = wt & "," & If(IsDBNull(DR("tb3_J301005")) = True, "", If(DR("tb3_J301005") <> "", """" & DR("tb3_J301005") & """", "")) '高額療養費　高額患者負担金算定一般　件数 
+                    wt = wt & "," & If(IsDBNull(DR("tb3_J301005")) = True, "", If(DR("tb3_J301005") <> "", """" & Replace(DR("tb3_J301005"), """", """""") & """", "")) '高額療養費　高額患者負担金算定一般　件数 
                     wt = wt & "," & DR("tb3_J301105")      '高額療養費　高額患者負担金算定一般　日数 
                     wt = wt & "," & DR("tb3_J301205")      '高額療養費　高額患者負担金算定一般　実日数 
                     wt = wt & "," & DR("tb3_J301305")      '高額療養費　高額患者負担金算定一般　点数 
@@ -1104,7 +1104,7 @@ Partial Public Class FPDCLASSjcsv
                     wt = wt & "," & (Fix(Decimal.Parse(DR("tb3_J301705")) * 10000) / 10000).ToString("0.0000")   '高額療養費　高額患者負担金算定一般　负担率 
                     wt = wt & "," & DR("tb3_J301805")      '高額療養費　高額患者負担金算定一般　本人給付割合 
                     wt = wt & "," & DR("tb3_J301905")      '高額療養費　高額患者負担金算定一般　家族給付割合 
-                    wt = wt & "," & If(IsDBNull(DR("tb3_J301006")) = True, "", If(DR("tb3_J301006") <> "", """" & DR("tb3_J301006") & """", "")) '高額療養費　高額療養費（現金給付　昭和１６年４月以前出産）件数 
+                    wt = wt & "," & If(IsDBNull(DR("tb3_J301006")) = True, "", If(DR("tb3_J301006") <> "", """" & Replace(DR("tb3_J301006"), """", """""") & """", "")) '高額療養費　高額療養費（現金給付　昭和１６年４月以前出産）件数 
                     wt = wt & "," & DR("tb3_J301106")      '高額療養費　高額療養費（現金給付　昭和１６年４月以前出産）日数 
                     wt = wt & "," & DR("tb3_J301206")      '高額療養費　高額療養費（現金給付　昭和１６年４月以前出産）実日数 
                     wt = wt & "," & DR("tb3_J301306")      '高額療養費　高額療養費（現金給付　昭和１６年４月以前出産）点数 
@@ -1113,7 +1113,7 @@ Partial Public Class FPDCLASSjcsv
                     wt = wt & "," & (Fix(Decimal.Parse(DR("tb3_J301706")) * 10000) / 10000).ToString("0.0000")   '高額療養費　高額療養費（現金給付　昭和１６年４月以前出産）负担率 
                     wt = wt & "," & DR("tb3_J301806")      '高額療養費　高額療養費（現金給付　昭和１６年４月以前出産）本人給付割合 
                     wt = wt & "," & DR("tb3_J301906")      '高額療養費　高額療養費（現金給付　昭和１６年４月以前出産）家族給付割合 
-                    wt = wt & "," & If(IsDBNull(DR("tb3_J301007")) = True, "", If(DR("tb3_J301007") <> "", """" & DR("tb3_J301007") & """", "")) '高額療養費　高額療養費（現金給付　業務上外の明らかでない者）件数 
+                    wt = wt & "," & If(IsDBNull(DR("tb3_J301007")) = True, "", If(DR("tb3_J301007") <> "", """" & Replace(DR("tb3_J301007"), """", """""") & """", "")) '高額療養費　高額療養費（現金給付　業務上外の明らかでない者）件数 
                     wt = wt & "," & DR("tb3_J301107")      '高額療養費　高額療養費（現金給付　業務上外の明らかでない者）日数 
                     wt = wt & "," & DR("tb3_J301207")      '高額療養費　高額療養費（現金給付　業務上外の明らかでない者）実日数 
                     wt = wt & "," & DR("tb3_J301307")      '高額療養費　高額療養費（現金給付　業務上外の明らかでない者）点数 
@@ -1122,7 +1122,7 @@ Partial Public Class FPDCLASSjcsv
                     wt = wt & "," & (Fix(Decimal.Parse(DR("tb3_J301707")) * 10000) / 10000).ToString("0.0000")   '高額療養費　高額療養費（現金給付　業務上外の明らかでない者）负担率 
                     wt = wt & "," & DR("tb3_J301807")      '高額療養費　高額療養費（現金給付　業務上外の明らかでない者）本人給付割合 
                     wt = wt & "," & DR("tb3_J301907")      '高額療養費　高額療養費（現金給付　業務上外の明らかでない者）家族給付割合 
-                    wt = wt & "," & If(IsDBNull(DR("tb3_J301008")) = True, "", If(DR("tb3_J301008") <> "", """" & DR("tb3_J301008") & """", "")) '高額療養費　高額療養費（現金給付　高額療養費　一部負担金）件数 
+                    wt = wt & "," & If(IsDBNull(DR("tb3_J301008")) = True, "", If(DR("tb3_J301008") <> "", """" & Replace(DR("tb3_J301008"), """", """""") & """", "")) '高額療養費　高額療養費（現金給付　高額療養費　一部負担金）件数 
                     wt = wt & "," & DR("tb3_J301108")      '高額療養費　高額療養費（現金給付　高額療養費　一部負担金）日数 
                     wt = wt & "," & DR("tb3_J301208")      '高額療養費　高額療養費（現金給付　高額療養費　一部負担金）実日数 
                     wt = wt & "," & DR("tb3_J301308")      '高額療養費　高額療養費（現金給付　高額療養費　一部負担金）点数 
@@ -1131,7 +1131,7 @@ Partial Public Class FPDCLASSjcsv
                     wt = wt & "," & (Fix(Decimal.Parse(DR("tb3_J301708")) * 10000) / 10000).ToString("0.0000")   '高額療養費　高額療養費（現金給付　高額療養費　一部負担金）负担率 
                     wt = wt & "," & DR("tb3_J301808")      '高額療養費　高額療養費（現金給付　高額療養費　一部負担金）本人給付割合 
                     wt = wt & "," & DR("tb3_J301908")      '高額療養費　高額療養費（現金給付　高額療養費　一部負担金）家族給付割合 
-                    wt = wt & "," & If(IsDBNull(DR("tb3_J301009")) = True, "", If(DR("tb3_J301009") <> "", """" & DR("tb3_J301009") & """", "")) '高額療養費　高額療養費（現金給付　特定疾患一部負担金）件数 
+                    wt = wt & "," & If(IsDBNull(DR("tb3_J301009")) = True, "", If(DR("tb3_J301009") <> "", """" & Replace(DR("tb3_J301009"), """", """""") & """", "")) '高額療養費　高額療養費（現金給付　特定疾患一部負担金）件数 
                     wt = wt & "," & DR("tb3_J301109")      '高額療養費　高額療養費（現金給付　特定疾患一部負担金）日数 
                     wt = wt & "," & DR("tb3_J301209")      '高額療養費　高額療養費（現金給付　特定疾患一部負担金）実日数 
                     wt = wt & "," & DR("tb3_J301309")      '高額療養費　高額療養費（現金給付　特定疾患一部負担金）点数 
@@ -1151,7 +1151,7 @@ Partial Public Class FPDCLASSjcsv
                     wt = wt & "," & CStr(Refer2("JISY08F32D", "J3509", "NENDO='" & DR("tb1_NENDO") & "' AND " & "TCD" & "=" & DR("tb1_TCD") & " AND " & "HCD" & "=" & DR("tb1_HCD")))   '食事療養費超過額 
                     ' tb4 fills columns 289 to 369 in nine-field groups, with group g starting at
                     ' 289 + 9(g−1).
-                    wt = wt & "," & If(IsDBNull(DR("tb4_J401001")) = True, "", If(DR("tb4_J401001") <> "", """" & DR("tb4_J401001") & """", "")) '訪問看護療養食事療養費件数 
+                    wt = wt & "," & If(IsDBNull(DR("tb4_J401001")) = True, "", If(DR("tb4_J401001") <> "", """" & Replace(DR("tb4_J401001"), """", """""") & """", "")) '訪問看護療養食事療養費件数 
                     wt = wt & "," & DR("tb4_J401101")      '訪問看護療養食事療養費日数 
                     wt = wt & "," & DR("tb4_J401201")      '訪問看護療養食事療養費実日数 
                     wt = wt & "," & DR("tb4_J401301")      '訪問看護療養食事療養費点数 
@@ -1160,7 +1160,7 @@ Partial Public Class FPDCLASSjcsv
                     wt = wt & "," & (Fix(Decimal.Parse(DR("tb4_J401701")) * 10000) / 10000).ToString("0.0000")   '訪問看護療養食事療養費负担率 
                     wt = wt & "," & DR("tb4_J401801")      '訪問看護療養食事療養費本人給付割合 
                     wt = wt & "," & DR("tb4_J401901")      '訪問看護療養食事療養費家族給付割合 
-                    wt = wt & "," & If(IsDBNull(DR("tb4_J401002")) = True, "", If(DR("tb4_J401002") <> "", """" & DR("tb4_J401002") & """", "")) '療養食事療養費　療養費件数 
+                    wt = wt & "," & If(IsDBNull(DR("tb4_J401002")) = True, "", If(DR("tb4_J401002") <> "", """" & Replace(DR("tb4_J401002"), """", """""") & """", "")) '療養食事療養費　療養費件数 
                     wt = wt & "," & DR("tb4_J401102")      '療養食事療養費　療養費日数 
                     wt = wt & "," & DR("tb4_J401202")      '療養食事療養費　療養費実日数 
                     wt = wt & "," & DR("tb4_J401302")      '療養食事療養費　療養費点数 
@@ -1169,7 +1169,7 @@ Partial Public Class FPDCLASSjcsv
                     wt = wt & "," & (Fix(Decimal.Parse(DR("tb4_J401702")) * 10000) / 10000).ToString("0.0000")   '療養食事療養費　療養費负担率 
                     wt = wt & "," & DR("tb4_J401802")      '療養食事療養費　療養費本人給付割合 
                     wt = wt & "," & DR("tb4_J401902")      '療養食事療養費　療養費家族給付割合 
-                    wt = wt & "," & If(IsDBNull(DR("tb4_J401003")) = True, "", If(DR("tb4_J401003") <> "", """" & DR("tb4_J401003") & """", "")) '療養食事療養費　特別療養費件数 
+                    wt = wt & "," & If(IsDBNull(DR("tb4_J401003")) = True, "", If(DR("tb4_J401003") <> "", """" & Replace(DR("tb4_J401003"), """", """""") & """", "")) '療養食事療養費　特別療養費件数 
                     wt = wt & "," & DR("tb4_J401103")      '療養食事療養費　特別療養費日数 
                     wt = wt & "," & DR("tb4_J401203")      '療養食事療養費　特別療養費実日数 
                     wt = wt & "," & DR("tb4_J401303")      '療養食事療養費　特別療養費点数 
@@ -1178,7 +1178,7 @@ Partial Public Class FPDCLASSjcsv
                     wt = wt & "," & (Fix(Decimal.Parse(DR("tb4_J401703")) * 10000) / 10000).ToString("0.0000")   '療養食事療養費　特別療養費负担率 
                     wt = wt & "," & DR("tb4_J401803")      '療養食事療養費　特別療養費本人給付割合 
                     wt = wt & "," & DR("tb4_J401903")      '療養食事療養費　特別療養費家族給付割合 
-                    wt = wt & "," & If(IsDBNull(DR("tb4_J401004")) = True, "", If(DR("tb4_J401004") <> "", """" & DR("tb4_J401004") & """", "")) '療養食事療養費　療養食事療養費件数 
+                    wt = wt & "," & If(IsDBNull(DR("tb4_J401004")) = True, "", If(DR("tb4_J401004") <> "", """" & Replace(DR("tb4_J401004"), """", """""") & """", "")) '療養食事療養費　療養食事療養費件数 
                     wt = wt & "," & DR("tb4_J401104")      '療養食事療養費　療養食事療養費日数 
                     wt = wt & "," & DR("tb4_J401204")      '療養食事療養費　療養食事療養費実日数 
                     wt = wt & "," & DR("tb4_J401304")      '療養食事療養費　療養食事療養費点数 
@@ -1187,7 +1187,7 @@ Partial Public Class FPDCLASSjcsv
                     wt = wt & "," & (Fix(Decimal.Parse(DR("tb4_J401704")) * 10000) / 10000).ToString("0.0000")   '療養食事療養費　療養食事療養費负担率 
                     wt = wt & "," & DR("tb4_J401804")      '療養食事療養費　療養食事療養費本人給付割合 
                     wt = wt & "," & DR("tb4_J401904")      '療養食事療養費　療養食事療養費家族給付割合 
-                    wt = wt & "," & If(IsDBNull(DR("tb4_J401005")) = True, "", If(DR("tb4_J401005") <> "", """" & DR("tb4_J401005") & """", "")) '療養食事療養費　療養費（現金給付　昭和１６年４月以前出産）件数 
+                    wt = wt & "," & If(IsDBNull(DR("tb4_J401005")) = True, "", If(DR("tb4_J401005") <> "", """" & Replace(DR("tb4_J401005"), """", """""") & """", "")) '療養食事療養費　療養費（現金給付　昭和１６年４月以前出産）件数 
                     wt = wt & "," & DR("tb4_J401105")      '療養食事療養費　療養費（現金給付　昭和１６年４月以前出産）日数 
                     wt = wt & "," & DR("tb4_J401205")      '療養食事療養費　療養費（現金給付　昭和１６年４月以前出産）実日数 
                     wt = wt & "," & DR("tb4_J401305")      '療養食事療養費　療養費（現金給付　昭和１６年４月以前出産）点数 
@@ -1196,7 +1196,7 @@ Partial Public Class FPDCLASSjcsv
                     wt = wt & "," & (Fix(Decimal.Parse(DR("tb4_J401705")) * 10000) / 10000).ToString("0.0000")   '療養食事療養費　療養費（現金給付　昭和１６年４月以前出産）负担率 
                     wt = wt & "," & DR("tb4_J401805")      '療養食事療養費　療養費（現金給付　昭和１６年４月以前出産）本人給付割合 
                     wt = wt & "," & DR("tb4_J401905")      '療養食事療養費　療養費（現金給付　昭和１６年４月以前出産）家族給付割合 
-                    wt = wt & "," & If(IsDBNull(DR("tb4_J401006")) = True, "", If(DR("tb4_J401006") <> "", """" & DR("tb4_J401006") & """", "")) '療養食事療養費　療養費（現金給付　業務上外の明らかでない者）件数 
+                    wt = wt & "," & If(IsDBNull(DR("tb4_J401006")) = True, "", If(DR("tb4_J401006") <> "", """" & Replace(DR("tb4_J401006"), """", """""") & """", "")) '療養食事療養費　療養費（現金給付　業務上外の明らかでない者）件数 
                     wt = wt & "," & DR("tb4_J401106")      '療養食事療養費　療養費（現金給付　業務上外の明らかでない者）日数 
                     wt = wt & "," & DR("tb4_J401206")      '療養食事療養費　療養費（現金給付　業務上外の明らかでない者）実日数 
                     wt = wt & "," & DR("tb4_J401306")      '療養食事療養費　療養費（現金給付　業務上外の明らかでない者）点数 
@@ -1205,7 +1205,7 @@ Partial Public Class FPDCLASSjcsv
                     wt = wt & "," & (Fix(Decimal.Parse(DR("tb4_J401706")) * 10000) / 10000).ToString("0.0000")   '療養食事療養費　療養費（現金給付　業務上外の明らかでない者）负担率 
                     wt = wt & "," & DR("tb4_J401806")      '療養食事療養費　療養費（現金給付　業務上外の明らかでない者）本人給付割合 
                     wt = wt & "," & DR("tb4_J401906")      '療養食事療養費　療養費（現金給付　業務上外の明らかでない者）家族給付割合 
-                    wt = wt & "," & If(IsDBNull(DR("tb4_J401007")) = True, "", If(DR("tb4_J401007") <> "", """" & DR("tb4_J401007") & """", "")) '療養食事療養費　療養費（現金給付　出産一時金）件数 
+                    wt = wt & "," & If(IsDBNull(DR("tb4_J401007")) = True, "", If(DR("tb4_J401007") <> "", """" & Replace(DR("tb4_J401007"), """", """""") & """", "")) '療養食事療養費　療養費（現金給付　出産一時金）件数 
                     wt = wt & "," & DR("tb4_J401107")      '療養食事療養費　療養費（現金給付　出産一時金）日数 
                     wt = wt & "," & DR("tb4_J401207")      '療養食事療養費　療養費（現金給付　出産一時金）実日数 
                     wt = wt & "," & DR("tb4_J401307")      '療養食事療養費　療養費（現金給付　出産一時金）点数 
@@ -1214,7 +1214,7 @@ Partial Public Class FPDCLASSjcsv
                     wt = wt & "," & (Fix(Decimal.Parse(DR("tb4_J401707")) * 10000) / 10000).ToString("0.0000")   '療養食事療養費　療養費（現金給付　出産一時金）负担率 
                     wt = wt & "," & DR("tb4_J401807")      '療養食事療養費　療養費（現金給付　出産一時金）本人給付割合 
                     wt = wt & "," & DR("tb4_J401907")      '療養食事療養費　療養費（現金給付　出産一時金）家族給付割合 
-                    wt = wt & "," & If(IsDBNull(DR("tb4_J401008")) = True, "", If(DR("tb4_J401008") <> "", """" & DR("tb4_J401008") & """", "")) '療養食事療養費　療養費（現金給付　埋葬料）件数 
+                    wt = wt & "," & If(IsDBNull(DR("tb4_J401008")) = True, "", If(DR("tb4_J401008") <> "", """" & Replace(DR("tb4_J401008"), """", """""") & """", "")) '療養食事療養費　療養費（現金給付　埋葬料）件数 
                     wt = wt & "," & DR("tb4_J401108")      '療養食事療養費　療養費（現金給付　埋葬料）日数 
                     wt = wt & "," & DR("tb4_J401208")      '療養食事療養費　療養費（現金給付　埋葬料）実日数 
                     wt = wt & "," & DR("tb4_J401308")      '療養食事療養費　療養費（現金給付　埋葬料）点数 
@@ -1223,7 +1223,7 @@ Partial Public Class FPDCLASSjcsv
                     wt = wt & "," & (Fix(Decimal.Parse(DR("tb4_J401708")) * 10000) / 10000).ToString("0.0000")   '療養食事療養費　療養費（現金給付　埋葬料）负担率 
                     wt = wt & "," & DR("tb4_J401808")      '療養食事療養費　療養費（現金給付　埋葬料）本人給付割合 
                     wt = wt & "," & DR("tb4_J401908")      '療養食事療養費　療養費（現金給付　埋葬料）家族給付割合 
-                    wt = wt & "," & If(IsDBNull(DR("tb4_J401009")) = True, "", If(DR("tb4_J401009") <> "", """" & DR("tb4_J401009") & """", "")) '療養食事療養費　療養費（現金給付　埋葬料（費）)件数 
+                    wt = wt & "," & If(IsDBNull(DR("tb4_J401009")) = True, "", If(DR("tb4_J401009") <> "", """" & Replace(DR("tb4_J401009"), """", """""") & """", "")) '療養食事療養費　療養費（現金給付　埋葬料（費）)件数 
                     wt = wt & "," & DR("tb4_J401109")      '療養食事療養費　療養費（現金給付　埋葬料（費）)日数 
                     wt = wt & "," & DR("tb4_J401209")      '療養食事療養費　療養費（現金給付　埋葬料（費）)実日数 
                     wt = wt & "," & DR("tb4_J401309")      '療養食事療養費　療養費（現金給付　埋葬料（費）)点数 

@@ -320,7 +320,7 @@ Partial Public Class FPDCLASSjcsv
                     ' The name is looked up by prefecture and insurer number. An empty result
                     ' gives an empty, unquoted field. Otherwise the second lookup's value is
                     ' written inside quotes.
-                    mystrCSV = mystrCSV & "," & If(Refer("保険者マスタ", "HNM", CStr("TCD=" & mysqldr("tb1_TCD") & " AND " & "HCD" & "=" & mysqldr("tb1_HCD"))) <> "", """" & Refer("保険者マスタ", "HNM", CStr("TCD=" & mysqldr("tb1_TCD") & " AND " & "HCD" & "=" & mysqldr("tb1_HCD"))) & """", "")   '保険者名
+                    mystrCSV = mystrCSV & "," & If(Refer("保険者マスタ", "HNM", CStr("TCD=" & mysqldr("tb1_TCD") & " AND " & "HCD" & "=" & mysqldr("tb1_HCD"))) <> "", """" & Replace(Refer("保険者マスタ", "HNM", CStr("TCD=" & mysqldr("tb1_TCD") & " AND " & "HCD" & "=" & mysqldr("tb1_HCD"))), """", """""") & """", "")   '保険者名
 
                     ' The value is cut to 8 decimal places by truncating toward zero, not by
                     ' rounding. For example, 12.3456789012 becomes 1234567890.12 after

@@ -333,7 +333,7 @@ Partial Public Class FPDCLASSjcsv
                     ' The name is quoted only when the lookup finds one. Otherwise an empty field
                     ' is written, which keeps the column count the same.
                     WW_LINEstr &= "," & If(Refer("保険者マスタ", "HNM", "TCD=" & WR_Odr("tb1_TCD") & " AND " & "HCD" & "=" & WR_Odr("tb1_HCD")) <> "",
-                                            """" & Refer("保険者マスタ", "HNM", "TCD=" & WR_Odr("tb1_TCD") & " AND " & "HCD" & "=" & WR_Odr("tb1_HCD")) & """", "")
+                                            """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & WR_Odr("tb1_TCD") & " AND " & "HCD" & "=" & WR_Odr("tb1_HCD")), """", """""") & """", "")
 
 
                     ' J0001 is cut to 8 decimals toward zero and then padded to 8. For example,

@@ -852,13 +852,13 @@ Partial Public Class FPDCLASSjcsv
                     ' numeric text, because it is parsed as Decimal and truncated to eight places:
                     ' 0.123456789 gives 12345678.9, Fix cuts it to 12345678, and 0.12345678 is
                     ' written.
-                    strBuf = strBuf & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & DBcmd.Item("tb1_TCD") & " AND " & "HCD" & "=" & DBcmd.Item("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & DBcmd.Item("tb1_TCD") & " AND " & "HCD" & "=" & DBcmd.Item("tb1_HCD")) & """", "")
+                    strBuf = strBuf & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & DBcmd.Item("tb1_TCD") & " AND " & "HCD" & "=" & DBcmd.Item("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & DBcmd.Item("tb1_TCD") & " AND " & "HCD" & "=" & DBcmd.Item("tb1_HCD")), """", """""") & """", "")
                     '実施済報告書(Ｆ)データから
                     'J0151	実施済保険者は何%以上何%未満
                     strBuf = strBuf & "," & (Fix(Decimal.Parse(Refer2("JISY08F32B", "J0151", "NENDO='" & DBcmd.Item("tb1_NENDO") & "' AND " & "TCD" & "=" & DBcmd.Item("tb1_TCD") & " AND " & "HCD" & "=" & DBcmd.Item("tb1_HCD"))) * 100000000D) / 100000000D).ToString("0.00000000")
                     'J1票
                     'J1010
-                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb1_J101001")), "", If(DBcmd.Item("tb1_J101001") <> "", """" & DBcmd.Item("tb1_J101001") & """", ""))
+                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb1_J101001")), "", If(DBcmd.Item("tb1_J101001") <> "", """" & Replace(DBcmd.Item("tb1_J101001"), """", """""") & """", ""))
                     'J1011
                     strBuf = strBuf & "," & DBcmd.Item("tb1_J101101")
                     'J1012
@@ -878,7 +878,7 @@ Partial Public Class FPDCLASSjcsv
                     'J1019
                     strBuf = strBuf & "," & DBcmd.Item("tb1_J101901")
                     'J1020
-                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb1_J101002")), "", If(DBcmd.Item("tb1_J101002") <> "", """" & DBcmd.Item("tb1_J101002") & """", ""))
+                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb1_J101002")), "", If(DBcmd.Item("tb1_J101002") <> "", """" & Replace(DBcmd.Item("tb1_J101002"), """", """""") & """", ""))
                     'J1021
                     strBuf = strBuf & "," & DBcmd.Item("tb1_J101102")
                     'J1022
@@ -898,7 +898,7 @@ Partial Public Class FPDCLASSjcsv
                     'J1029
                     strBuf = strBuf & "," & DBcmd.Item("tb1_J101902")
                     'J1030
-                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb1_J101003")), "", If(DBcmd.Item("tb1_J101003") <> "", """" & DBcmd.Item("tb1_J101003") & """", ""))
+                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb1_J101003")), "", If(DBcmd.Item("tb1_J101003") <> "", """" & Replace(DBcmd.Item("tb1_J101003"), """", """""") & """", ""))
                     'J1031
                     strBuf = strBuf & "," & DBcmd.Item("tb1_J101103")
                     'J1032
@@ -918,7 +918,7 @@ Partial Public Class FPDCLASSjcsv
                     'J1039
                     strBuf = strBuf & "," & DBcmd.Item("tb1_J101903")
                     'J1040
-                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb1_J101004")), "", If(DBcmd.Item("tb1_J101004") <> "", """" & DBcmd.Item("tb1_J101004") & """", ""))
+                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb1_J101004")), "", If(DBcmd.Item("tb1_J101004") <> "", """" & Replace(DBcmd.Item("tb1_J101004"), """", """""") & """", ""))
                     'J1041
                     strBuf = strBuf & "," & DBcmd.Item("tb1_J101104")
                     'J1042
@@ -938,7 +938,7 @@ Partial Public Class FPDCLASSjcsv
                     'J1049
                     strBuf = strBuf & "," & DBcmd.Item("tb1_J101904")
                     'J1050
-                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb1_J101005")), "", If(DBcmd.Item("tb1_J101005") <> "", """" & DBcmd.Item("tb1_J101005") & """", ""))
+                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb1_J101005")), "", If(DBcmd.Item("tb1_J101005") <> "", """" & Replace(DBcmd.Item("tb1_J101005"), """", """""") & """", ""))
                     'J1051
                     strBuf = strBuf & "," & DBcmd.Item("tb1_J101105")
                     'J1052
@@ -958,7 +958,7 @@ Partial Public Class FPDCLASSjcsv
                     'J1059
                     strBuf = strBuf & "," & DBcmd.Item("tb1_J101905")
                     'J1060
-                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb1_J101006")), "", If(DBcmd.Item("tb1_J101006") <> "", """" & DBcmd.Item("tb1_J101006") & """", ""))
+                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb1_J101006")), "", If(DBcmd.Item("tb1_J101006") <> "", """" & Replace(DBcmd.Item("tb1_J101006"), """", """""") & """", ""))
                     'J1061
                     strBuf = strBuf & "," & DBcmd.Item("tb1_J101106")
                     'J1062
@@ -978,7 +978,7 @@ Partial Public Class FPDCLASSjcsv
                     'J1069
                     strBuf = strBuf & "," & DBcmd.Item("tb1_J101906")
                     'J1070
-                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb1_J101007")), "", If(DBcmd.Item("tb1_J101007") <> "", """" & DBcmd.Item("tb1_J101007") & """", ""))
+                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb1_J101007")), "", If(DBcmd.Item("tb1_J101007") <> "", """" & Replace(DBcmd.Item("tb1_J101007"), """", """""") & """", ""))
                     'J1071
                     strBuf = strBuf & "," & DBcmd.Item("tb1_J101107")
                     'J1072
@@ -998,7 +998,7 @@ Partial Public Class FPDCLASSjcsv
                     'J1079
                     strBuf = strBuf & "," & DBcmd.Item("tb1_J101907")
                     'J1080
-                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb1_J101008")), "", If(DBcmd.Item("tb1_J101008") <> "", """" & DBcmd.Item("tb1_J101008") & """", ""))
+                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb1_J101008")), "", If(DBcmd.Item("tb1_J101008") <> "", """" & Replace(DBcmd.Item("tb1_J101008"), """", """""") & """", ""))
                     'J1081
                     strBuf = strBuf & "," & DBcmd.Item("tb1_J101108")
                     'J1082
@@ -1018,7 +1018,7 @@ Partial Public Class FPDCLASSjcsv
                     'J1089
                     strBuf = strBuf & "," & DBcmd.Item("tb1_J101908")
                     'J1090
-                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb1_J101009")), "", If(DBcmd.Item("tb1_J101009") <> "", """" & DBcmd.Item("tb1_J101009") & """", ""))
+                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb1_J101009")), "", If(DBcmd.Item("tb1_J101009") <> "", """" & Replace(DBcmd.Item("tb1_J101009"), """", """""") & """", ""))
                     'J1091
                     strBuf = strBuf & "," & DBcmd.Item("tb1_J101109")
                     'J1092
@@ -1062,7 +1062,7 @@ Partial Public Class FPDCLASSjcsv
                     strBuf = strBuf & "," & CStr(Refer2("JISY08F32B", "J1509", "NENDO='" & DBcmd.Item("tb1_NENDO") & "' AND " &
                         "TCD" & "=" & DBcmd.Item("tb1_TCD") & " AND " & "HCD" & "=" & DBcmd.Item("tb1_HCD")))
                     'J2010
-                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb2_J201001")), "", If(DBcmd.Item("tb2_J201001") <> "", """" & DBcmd.Item("tb2_J201001") & """", ""))
+                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb2_J201001")), "", If(DBcmd.Item("tb2_J201001") <> "", """" & Replace(DBcmd.Item("tb2_J201001"), """", """""") & """", ""))
                     'J2011
                     strBuf = strBuf & "," & DBcmd.Item("tb2_J201101")
                     'J2012
@@ -1082,7 +1082,7 @@ Partial Public Class FPDCLASSjcsv
                     'J2019
                     strBuf = strBuf & "," & DBcmd.Item("tb2_J201901")
                     'J2020
-                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb2_J201002")), "", If(DBcmd.Item("tb2_J201002") <> "", """" & DBcmd.Item("tb2_J201002") & """", ""))
+                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb2_J201002")), "", If(DBcmd.Item("tb2_J201002") <> "", """" & Replace(DBcmd.Item("tb2_J201002"), """", """""") & """", ""))
                     'J2021
                     strBuf = strBuf & "," & DBcmd.Item("tb2_J201102")
                     'J2022
@@ -1102,7 +1102,7 @@ Partial Public Class FPDCLASSjcsv
                     'J2029
                     strBuf = strBuf & "," & DBcmd.Item("tb2_J201902")
                     'J2030
-                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb2_J201003")), "", If(DBcmd.Item("tb2_J201003") <> "", """" & DBcmd.Item("tb2_J201003") & """", ""))
+                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb2_J201003")), "", If(DBcmd.Item("tb2_J201003") <> "", """" & Replace(DBcmd.Item("tb2_J201003"), """", """""") & """", ""))
                     'J2031
                     strBuf = strBuf & "," & DBcmd.Item("tb2_J201103")
                     'J2032
@@ -1122,7 +1122,7 @@ Partial Public Class FPDCLASSjcsv
                     'J2039
                     strBuf = strBuf & "," & DBcmd.Item("tb2_J201903")
                     'J2040
-                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb2_J201004")), "", If(DBcmd.Item("tb2_J201004") <> "", """" & DBcmd.Item("tb2_J201004") & """", ""))
+                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb2_J201004")), "", If(DBcmd.Item("tb2_J201004") <> "", """" & Replace(DBcmd.Item("tb2_J201004"), """", """""") & """", ""))
                     'J2041
                     strBuf = strBuf & "," & DBcmd.Item("tb2_J201104")
                     'J2042
@@ -1142,7 +1142,7 @@ Partial Public Class FPDCLASSjcsv
                     'J2049
                     strBuf = strBuf & "," & DBcmd.Item("tb2_J201904")
                     'J2050
-                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb2_J201005")), "", If(DBcmd.Item("tb2_J201005") <> "", """" & DBcmd.Item("tb2_J201005") & """", ""))
+                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb2_J201005")), "", If(DBcmd.Item("tb2_J201005") <> "", """" & Replace(DBcmd.Item("tb2_J201005"), """", """""") & """", ""))
                     'J2051
                     strBuf = strBuf & "," & DBcmd.Item("tb2_J201105")
                     'J2052
@@ -1162,7 +1162,7 @@ Partial Public Class FPDCLASSjcsv
                     'J2059
                     strBuf = strBuf & "," & DBcmd.Item("tb2_J201905")
                     'J2060
-                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb2_J201006")), "", If(DBcmd.Item("tb2_J201006") <> "", """" & DBcmd.Item("tb2_J201006") & """", ""))
+                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb2_J201006")), "", If(DBcmd.Item("tb2_J201006") <> "", """" & Replace(DBcmd.Item("tb2_J201006"), """", """""") & """", ""))
                     'J2061
                     strBuf = strBuf & "," & DBcmd.Item("tb2_J201106")
                     'J2062
@@ -1182,7 +1182,7 @@ Partial Public Class FPDCLASSjcsv
                     'J2069
                     strBuf = strBuf & "," & DBcmd.Item("tb2_J201906")
                     'J2070
-                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb2_J201007")), "", If(DBcmd.Item("tb2_J201007") <> "", """" & DBcmd.Item("tb2_J201007") & """", ""))
+                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb2_J201007")), "", If(DBcmd.Item("tb2_J201007") <> "", """" & Replace(DBcmd.Item("tb2_J201007"), """", """""") & """", ""))
                     'J2071
                     strBuf = strBuf & "," & DBcmd.Item("tb2_J201107")
                     'J2072
@@ -1202,7 +1202,7 @@ Partial Public Class FPDCLASSjcsv
                     'J2079
                     strBuf = strBuf & "," & DBcmd.Item("tb2_J201907")
                     'J2080
-                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb2_J201008")), "", If(DBcmd.Item("tb2_J201008") <> "", """" & DBcmd.Item("tb2_J201008") & """", ""))
+                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb2_J201008")), "", If(DBcmd.Item("tb2_J201008") <> "", """" & Replace(DBcmd.Item("tb2_J201008"), """", """""") & """", ""))
                     'J2081
                     strBuf = strBuf & "," & DBcmd.Item("tb2_J201108")
                     'J2082
@@ -1222,7 +1222,7 @@ Partial Public Class FPDCLASSjcsv
                     'J2089
                     strBuf = strBuf & "," & DBcmd.Item("tb2_J201908")
                     'J2090
-                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb2_J201009")), "", If(DBcmd.Item("tb2_J201009") <> "", """" & DBcmd.Item("tb2_J201009") & """", ""))
+                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb2_J201009")), "", If(DBcmd.Item("tb2_J201009") <> "", """" & Replace(DBcmd.Item("tb2_J201009"), """", """""") & """", ""))
                     'J2091
                     strBuf = strBuf & "," & DBcmd.Item("tb2_J201109")
                     'J2092
@@ -1268,7 +1268,7 @@ Partial Public Class FPDCLASSjcsv
 
                     'J3票
                     'J3010
-                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb3_J301001")), "", If(DBcmd.Item("tb3_J301001") <> "", """" & DBcmd.Item("tb3_J301001") & """", ""))
+                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb3_J301001")), "", If(DBcmd.Item("tb3_J301001") <> "", """" & Replace(DBcmd.Item("tb3_J301001"), """", """""") & """", ""))
                     'J3011
                     strBuf = strBuf & "," & DBcmd.Item("tb3_J301101")
                     'J3012
@@ -1286,7 +1286,7 @@ Partial Public Class FPDCLASSjcsv
                     'J3019
                     strBuf = strBuf & "," & DBcmd.Item("tb3_J301901")
                     'J3020
-                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb3_J301002")), "", If(DBcmd.Item("tb3_J301002") <> "", """" & DBcmd.Item("tb3_J301002") & """", ""))
+                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb3_J301002")), "", If(DBcmd.Item("tb3_J301002") <> "", """" & Replace(DBcmd.Item("tb3_J301002"), """", """""") & """", ""))
                     'J3021
                     strBuf = strBuf & "," & DBcmd.Item("tb3_J301102")
                     'J3022
@@ -1304,7 +1304,7 @@ Partial Public Class FPDCLASSjcsv
                     'J3029
                     strBuf = strBuf & "," & DBcmd.Item("tb3_J301902")
                     'J3030
-                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb3_J301003")), "", If(DBcmd.Item("tb3_J301003") <> "", """" & DBcmd.Item("tb3_J301003") & """", ""))
+                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb3_J301003")), "", If(DBcmd.Item("tb3_J301003") <> "", """" & Replace(DBcmd.Item("tb3_J301003"), """", """""") & """", ""))
                     'J3031
                     strBuf = strBuf & "," & DBcmd.Item("tb3_J301103")
                     'J3032
@@ -1322,7 +1322,7 @@ Partial Public Class FPDCLASSjcsv
                     'J3039
                     strBuf = strBuf & "," & DBcmd.Item("tb3_J301903")
                     'J3040
-                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb3_J301004")), "", If(DBcmd.Item("tb3_J301004") <> "", """" & DBcmd.Item("tb3_J301004") & """", ""))
+                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb3_J301004")), "", If(DBcmd.Item("tb3_J301004") <> "", """" & Replace(DBcmd.Item("tb3_J301004"), """", """""") & """", ""))
                     'J3041
                     strBuf = strBuf & "," & DBcmd.Item("tb3_J301104")
                     'J3042
@@ -1340,7 +1340,7 @@ Partial Public Class FPDCLASSjcsv
                     'J3049
                     strBuf = strBuf & "," & DBcmd.Item("tb3_J301904")
                     'J3050
-                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb3_J301005")), "", If(DBcmd.Item("tb3_J301005") <> "", """" & DBcmd.Item("tb3_J301005") & """", ""))
+                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb3_J301005")), "", If(DBcmd.Item("tb3_J301005") <> "", """" & Replace(DBcmd.Item("tb3_J301005"), """", """""") & """", ""))
                     'J3051
                     strBuf = strBuf & "," & DBcmd.Item("tb3_J301105")
                     'J3052
@@ -1358,7 +1358,7 @@ Partial Public Class FPDCLASSjcsv
                     'J3059
                     strBuf = strBuf & "," & DBcmd.Item("tb3_J301905")
                     'J3060
-                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb3_J301006")), "", If(DBcmd.Item("tb3_J301006") <> "", """" & DBcmd.Item("tb3_J301006") & """", ""))
+                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb3_J301006")), "", If(DBcmd.Item("tb3_J301006") <> "", """" & Replace(DBcmd.Item("tb3_J301006"), """", """""") & """", ""))
                     'J3061
                     strBuf = strBuf & "," & DBcmd.Item("tb3_J301106")
                     'J3062
@@ -1376,7 +1376,7 @@ Partial Public Class FPDCLASSjcsv
                     'J3069
                     strBuf = strBuf & "," & DBcmd.Item("tb3_J301906")
                     'J3070
-                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb3_J301007")), "", If(DBcmd.Item("tb3_J301007") <> "", """" & DBcmd.Item("tb3_J301007") & """", ""))
+                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb3_J301007")), "", If(DBcmd.Item("tb3_J301007") <> "", """" & Replace(DBcmd.Item("tb3_J301007"), """", """""") & """", ""))
                     'J3071
                     strBuf = strBuf & "," & DBcmd.Item("tb3_J301107")
                     'J3072
@@ -1394,7 +1394,7 @@ Partial Public Class FPDCLASSjcsv
                     'J3079
                     strBuf = strBuf & "," & DBcmd.Item("tb3_J301907")
                     'J3080
-                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb3_J301008")), "", If(DBcmd.Item("tb3_J301008") <> "", """" & DBcmd.Item("tb3_J301008") & """", ""))
+                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb3_J301008")), "", If(DBcmd.Item("tb3_J301008") <> "", """" & Replace(DBcmd.Item("tb3_J301008"), """", """""") & """", ""))
                     'J3081
                     strBuf = strBuf & "," & DBcmd.Item("tb3_J301108")
                     'J3082
@@ -1412,7 +1412,7 @@ Partial Public Class FPDCLASSjcsv
                     'J3089
                     strBuf = strBuf & "," & DBcmd.Item("tb3_J301908")
                     'J3090
-                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb3_J301009")), "", If(DBcmd.Item("tb3_J301009") <> "", """" & DBcmd.Item("tb3_J301009") & """", ""))
+                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb3_J301009")), "", If(DBcmd.Item("tb3_J301009") <> "", """" & Replace(DBcmd.Item("tb3_J301009"), """", """""") & """", ""))
                     'J3091
                     strBuf = strBuf & "," & DBcmd.Item("tb3_J301109")
                     'J3092
@@ -1453,7 +1453,7 @@ Partial Public Class FPDCLASSjcsv
 
                     'J4票
                     'J4010
-                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb4_J401001")), "", If(DBcmd.Item("tb4_J401001") <> "", """" & DBcmd.Item("tb4_J401001") & """", ""))
+                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb4_J401001")), "", If(DBcmd.Item("tb4_J401001") <> "", """" & Replace(DBcmd.Item("tb4_J401001"), """", """""") & """", ""))
                     'J4011
                     strBuf = strBuf & "," & DBcmd.Item("tb4_J401101")
                     'J4012
@@ -1471,7 +1471,7 @@ Partial Public Class FPDCLASSjcsv
                     'J4019
                     strBuf = strBuf & "," & DBcmd.Item("tb4_J401901")
                     'J4020
-                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb4_J401002")), "", If(DBcmd.Item("tb4_J401002") <> "", """" & DBcmd.Item("tb4_J401002") & """", ""))
+                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb4_J401002")), "", If(DBcmd.Item("tb4_J401002") <> "", """" & Replace(DBcmd.Item("tb4_J401002"), """", """""") & """", ""))
                     'J4021
                     strBuf = strBuf & "," & DBcmd.Item("tb4_J401102")
                     'J4022
@@ -1489,7 +1489,7 @@ Partial Public Class FPDCLASSjcsv
                     'J4029
                     strBuf = strBuf & "," & DBcmd.Item("tb4_J401902")
                     'J4030
-                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb4_J401003")), "", If(DBcmd.Item("tb4_J401003") <> "", """" & DBcmd.Item("tb4_J401003") & """", ""))
+                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb4_J401003")), "", If(DBcmd.Item("tb4_J401003") <> "", """" & Replace(DBcmd.Item("tb4_J401003"), """", """""") & """", ""))
                     'J4031
                     strBuf = strBuf & "," & DBcmd.Item("tb4_J401103")
                     'J4032
@@ -1507,7 +1507,7 @@ Partial Public Class FPDCLASSjcsv
                     'J4039
                     strBuf = strBuf & "," & DBcmd.Item("tb4_J401903")
                     'J4040
-                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb4_J401004")), "", If(DBcmd.Item("tb4_J401004") <> "", """" & DBcmd.Item("tb4_J401004") & """", ""))
+                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb4_J401004")), "", If(DBcmd.Item("tb4_J401004") <> "", """" & Replace(DBcmd.Item("tb4_J401004"), """", """""") & """", ""))
                     'J4041
                     strBuf = strBuf & "," & DBcmd.Item("tb4_J401104")
                     'J4042
@@ -1525,7 +1525,7 @@ Partial Public Class FPDCLASSjcsv
                     'J4049
                     strBuf = strBuf & "," & DBcmd.Item("tb4_J401904")
                     'J4050
-                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb4_J401005")), "", If(DBcmd.Item("tb4_J401005") <> "", """" & DBcmd.Item("tb4_J401005") & """", ""))
+                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb4_J401005")), "", If(DBcmd.Item("tb4_J401005") <> "", """" & Replace(DBcmd.Item("tb4_J401005"), """", """""") & """", ""))
                     'J4051
                     strBuf = strBuf & "," & DBcmd.Item("tb4_J401105")
                     'J4052
@@ -1543,7 +1543,7 @@ Partial Public Class FPDCLASSjcsv
                     'J4059
                     strBuf = strBuf & "," & DBcmd.Item("tb4_J401905")
                     'J4060
-                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb4_J401006")), "", If(DBcmd.Item("tb4_J401006") <> "", """" & DBcmd.Item("tb4_J401006") & """", ""))
+                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb4_J401006")), "", If(DBcmd.Item("tb4_J401006") <> "", """" & Replace(DBcmd.Item("tb4_J401006"), """", """""") & """", ""))
                     'J4061
                     strBuf = strBuf & "," & DBcmd.Item("tb4_J401106")
                     'J4062
@@ -1561,7 +1561,7 @@ Partial Public Class FPDCLASSjcsv
                     'J4069
                     strBuf = strBuf & "," & DBcmd.Item("tb4_J401906")
                     'J4070
-                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb4_J401007")), "", If(DBcmd.Item("tb4_J401007") <> "", """" & DBcmd.Item("tb4_J401007") & """", ""))
+                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb4_J401007")), "", If(DBcmd.Item("tb4_J401007") <> "", """" & Replace(DBcmd.Item("tb4_J401007"), """", """""") & """", ""))
                     'J4071
                     strBuf = strBuf & "," & DBcmd.Item("tb4_J401107")
                     'J4072
@@ -1579,7 +1579,7 @@ Partial Public Class FPDCLASSjcsv
                     'J4079
                     strBuf = strBuf & "," & DBcmd.Item("tb4_J401907")
                     'J4080
-                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb4_J401008")), "", If(DBcmd.Item("tb4_J401008") <> "", """" & DBcmd.Item("tb4_J401008") & """", ""))
+                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb4_J401008")), "", If(DBcmd.Item("tb4_J401008") <> "", """" & Replace(DBcmd.Item("tb4_J401008"), """", """""") & """", ""))
                     'J4081
                     strBuf = strBuf & "," & DBcmd.Item("tb4_J401108")
                     'J4082
@@ -1597,7 +1597,7 @@ Partial Public Class FPDCLASSjcsv
                     'J4089
                     strBuf = strBuf & "," & DBcmd.Item("tb4_J401908")
                     'J4090
-                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb4_J401009")), "", If(DBcmd.Item("tb4_J401009") <> "", """" & DBcmd.Item("tb4_J401009") & """", ""))
+                    strBuf = strBuf & "," & If(IsDBNull(DBcmd.Item("tb4_J401009")), "", If(DBcmd.Item("tb4_J401009") <> "", """" & Replace(DBcmd.Item("tb4_J401009"), """", """""") & """", ""))
                     'J4091
                     strBuf = strBuf & "," & DBcmd.Item("tb4_J401109")
                     'J4092

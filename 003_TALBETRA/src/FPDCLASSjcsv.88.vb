@@ -858,7 +858,7 @@ Partial Public Class FPDCLASSjcsv
                     ' for the value. A non-empty name is wrapped in double quotes. An empty result
                     ' leaves the field empty and unquoted, so the column count stays 376. TCD and
                     ' HCD are concatenated into the filter without quotes.
-                    strWork = strWork & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & RdOdbc("tb1_TCD") & " AND " & "HCD" & "=" & RdOdbc("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & RdOdbc("tb1_TCD") & " AND " & "HCD" & "=" & RdOdbc("tb1_HCD")) & """", "")
+                    strWork = strWork & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & RdOdbc("tb1_TCD") & " AND " & "HCD" & "=" & RdOdbc("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & RdOdbc("tb1_TCD") & " AND " & "HCD" & "=" & RdOdbc("tb1_HCD")), """", """""") & """", "")
 
                     ' J0151 is cut toward zero at eight decimals, not rounded. For example,
                     ' 0.123456789 × 100000000 = 12345678.9, Fix gives 12345678, and dividing back
@@ -873,7 +873,7 @@ Partial Public Class FPDCLASSjcsv
                     ' field, and any other value is wrapped in double quotes. The remaining fields
                     ' of the block, except the truncated field 7, are appended as the reader
                     ' returns them, without quotes.
-                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb1_J101001")), "", If(RdOdbc("tb1_J101001") <> "", """" & RdOdbc("tb1_J101001") & """", "")))
+                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb1_J101001")), "", If(RdOdbc("tb1_J101001") <> "", """" & Replace(RdOdbc("tb1_J101001"), """", """""") & """", "")))
                     strWork = strWork & "," & RdOdbc("tb1_J101101")
                     strWork = strWork & "," & RdOdbc("tb1_J101201")
                     strWork = strWork & "," & RdOdbc("tb1_J101301")
@@ -891,7 +891,7 @@ Partial Public Class FPDCLASSjcsv
 
                     ' Block 2 repeats the ten-field pattern and maps to headers J1020 to J1029.
                     ' Each later block moves one decade up in the header names.
-                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb1_J101002")), "", If(RdOdbc("tb1_J101002") <> "", """" & RdOdbc("tb1_J101002") & """", "")))
+                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb1_J101002")), "", If(RdOdbc("tb1_J101002") <> "", """" & Replace(RdOdbc("tb1_J101002"), """", """""") & """", "")))
                     strWork = strWork & "," & RdOdbc("tb1_J101102")
                     strWork = strWork & "," & RdOdbc("tb1_J101202")
                     strWork = strWork & "," & RdOdbc("tb1_J101302")
@@ -902,7 +902,7 @@ Partial Public Class FPDCLASSjcsv
                     strWork = strWork & "," & RdOdbc("tb1_J101802")
                     strWork = strWork & "," & RdOdbc("tb1_J101902")
 
-                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb1_J101003")), "", If(RdOdbc("tb1_J101003") <> "", """" & RdOdbc("tb1_J101003") & """", "")))
+                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb1_J101003")), "", If(RdOdbc("tb1_J101003") <> "", """" & Replace(RdOdbc("tb1_J101003"), """", """""") & """", "")))
                     strWork = strWork & "," & RdOdbc("tb1_J101103")
                     strWork = strWork & "," & RdOdbc("tb1_J101203")
                     strWork = strWork & "," & RdOdbc("tb1_J101303")
@@ -913,7 +913,7 @@ Partial Public Class FPDCLASSjcsv
                     strWork = strWork & "," & RdOdbc("tb1_J101803")
                     strWork = strWork & "," & RdOdbc("tb1_J101903")
 
-                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb1_J101004")), "", If(RdOdbc("tb1_J101004") <> "", """" & RdOdbc("tb1_J101004") & """", "")))
+                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb1_J101004")), "", If(RdOdbc("tb1_J101004") <> "", """" & Replace(RdOdbc("tb1_J101004"), """", """""") & """", "")))
                     strWork = strWork & "," & RdOdbc("tb1_J101104")
                     strWork = strWork & "," & RdOdbc("tb1_J101204")
                     strWork = strWork & "," & RdOdbc("tb1_J101304")
@@ -924,7 +924,7 @@ Partial Public Class FPDCLASSjcsv
                     strWork = strWork & "," & RdOdbc("tb1_J101804")
                     strWork = strWork & "," & RdOdbc("tb1_J101904")
 
-                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb1_J101005")), "", If(RdOdbc("tb1_J101005") <> "", """" & RdOdbc("tb1_J101005") & """", "")))
+                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb1_J101005")), "", If(RdOdbc("tb1_J101005") <> "", """" & Replace(RdOdbc("tb1_J101005"), """", """""") & """", "")))
                     strWork = strWork & "," & RdOdbc("tb1_J101105")
                     strWork = strWork & "," & RdOdbc("tb1_J101205")
                     strWork = strWork & "," & RdOdbc("tb1_J101305")
@@ -935,7 +935,7 @@ Partial Public Class FPDCLASSjcsv
                     strWork = strWork & "," & RdOdbc("tb1_J101805")
                     strWork = strWork & "," & RdOdbc("tb1_J101905")
 
-                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb1_J101006")), "", If(RdOdbc("tb1_J101006") <> "", """" & RdOdbc("tb1_J101006") & """", "")))
+                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb1_J101006")), "", If(RdOdbc("tb1_J101006") <> "", """" & Replace(RdOdbc("tb1_J101006"), """", """""") & """", "")))
                     strWork = strWork & "," & RdOdbc("tb1_J101106")
                     strWork = strWork & "," & RdOdbc("tb1_J101206")
                     strWork = strWork & "," & RdOdbc("tb1_J101306")
@@ -946,7 +946,7 @@ Partial Public Class FPDCLASSjcsv
                     strWork = strWork & "," & RdOdbc("tb1_J101806")
                     strWork = strWork & "," & RdOdbc("tb1_J101906")
 
-                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb1_J101007")), "", If(RdOdbc("tb1_J101007") <> "", """" & RdOdbc("tb1_J101007") & """", "")))
+                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb1_J101007")), "", If(RdOdbc("tb1_J101007") <> "", """" & Replace(RdOdbc("tb1_J101007"), """", """""") & """", "")))
                     strWork = strWork & "," & RdOdbc("tb1_J101107")
                     strWork = strWork & "," & RdOdbc("tb1_J101207")
                     strWork = strWork & "," & RdOdbc("tb1_J101307")
@@ -957,7 +957,7 @@ Partial Public Class FPDCLASSjcsv
                     strWork = strWork & "," & RdOdbc("tb1_J101807")
                     strWork = strWork & "," & RdOdbc("tb1_J101907")
 
-                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb1_J101008")), "", If(RdOdbc("tb1_J101008") <> "", """" & RdOdbc("tb1_J101008") & """", "")))
+                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb1_J101008")), "", If(RdOdbc("tb1_J101008") <> "", """" & Replace(RdOdbc("tb1_J101008"), """", """""") & """", "")))
                     strWork = strWork & "," & RdOdbc("tb1_J101108")
                     strWork = strWork & "," & RdOdbc("tb1_J101208")
                     strWork = strWork & "," & RdOdbc("tb1_J101308")
@@ -968,7 +968,7 @@ Partial Public Class FPDCLASSjcsv
                     strWork = strWork & "," & RdOdbc("tb1_J101808")
                     strWork = strWork & "," & RdOdbc("tb1_J101908")
 
-                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb1_J101009")), "", If(RdOdbc("tb1_J101009") <> "", """" & RdOdbc("tb1_J101009") & """", "")))
+                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb1_J101009")), "", If(RdOdbc("tb1_J101009") <> "", """" & Replace(RdOdbc("tb1_J101009"), """", """""") & """", "")))
                     strWork = strWork & "," & RdOdbc("tb1_J101109")
                     strWork = strWork & "," & RdOdbc("tb1_J101209")
                     strWork = strWork & "," & RdOdbc("tb1_J101309")
@@ -996,7 +996,7 @@ Partial Public Class FPDCLASSjcsv
 
                     ' tb2 mirrors tb1: text in field 0, a four-decimal cut in field 7, raw values
                     ' elsewhere. Its 90 fields map to J2010 to J2099.
-                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb2_J201001")), "", If(RdOdbc("tb2_J201001") <> "", """" & RdOdbc("tb2_J201001") & """", "")))
+                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb2_J201001")), "", If(RdOdbc("tb2_J201001") <> "", """" & Replace(RdOdbc("tb2_J201001"), """", """""") & """", "")))
                     strWork = strWork & "," & RdOdbc("tb2_J201101")
                     strWork = strWork & "," & RdOdbc("tb2_J201201")
                     strWork = strWork & "," & RdOdbc("tb2_J201301")
@@ -1007,7 +1007,7 @@ Partial Public Class FPDCLASSjcsv
                     strWork = strWork & "," & RdOdbc("tb2_J201801")
                     strWork = strWork & "," & RdOdbc("tb2_J201901")
 
-                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb2_J201002")), "", If(RdOdbc("tb2_J201002") <> "", """" & RdOdbc("tb2_J201002") & """", "")))
+                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb2_J201002")), "", If(RdOdbc("tb2_J201002") <> "", """" & Replace(RdOdbc("tb2_J201002"), """", """""") & """", "")))
                     strWork = strWork & "," & RdOdbc("tb2_J201102")
                     strWork = strWork & "," & RdOdbc("tb2_J201202")
                     strWork = strWork & "," & RdOdbc("tb2_J201302")
@@ -1018,7 +1018,7 @@ Partial Public Class FPDCLASSjcsv
                     strWork = strWork & "," & RdOdbc("tb2_J201802")
                     strWork = strWork & "," & RdOdbc("tb2_J201902")
 
-                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb2_J201003")), "", If(RdOdbc("tb2_J201003") <> "", """" & RdOdbc("tb2_J201003") & """", "")))
+                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb2_J201003")), "", If(RdOdbc("tb2_J201003") <> "", """" & Replace(RdOdbc("tb2_J201003"), """", """""") & """", "")))
                     strWork = strWork & "," & RdOdbc("tb2_J201103")
                     strWork = strWork & "," & RdOdbc("tb2_J201203")
                     strWork = strWork & "," & RdOdbc("tb2_J201303")
@@ -1029,7 +1029,7 @@ Partial Public Class FPDCLASSjcsv
                     strWork = strWork & "," & RdOdbc("tb2_J201803")
                     strWork = strWork & "," & RdOdbc("tb2_J201903")
 
-                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb2_J201004")), "", If(RdOdbc("tb2_J201004") <> "", """" & RdOdbc("tb2_J201004") & """", "")))
+                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb2_J201004")), "", If(RdOdbc("tb2_J201004") <> "", """" & Replace(RdOdbc("tb2_J201004"), """", """""") & """", "")))
                     strWork = strWork & "," & RdOdbc("tb2_J201104")
                     strWork = strWork & "," & RdOdbc("tb2_J201204")
                     strWork = strWork & "," & RdOdbc("tb2_J201304")
@@ -1040,7 +1040,7 @@ Partial Public Class FPDCLASSjcsv
                     strWork = strWork & "," & RdOdbc("tb2_J201804")
                     strWork = strWork & "," & RdOdbc("tb2_J201904")
 
-                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb2_J201005")), "", If(RdOdbc("tb2_J201005") <> "", """" & RdOdbc("tb2_J201005") & """", "")))
+                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb2_J201005")), "", If(RdOdbc("tb2_J201005") <> "", """" & Replace(RdOdbc("tb2_J201005"), """", """""") & """", "")))
                     strWork = strWork & "," & RdOdbc("tb2_J201105")
                     strWork = strWork & "," & RdOdbc("tb2_J201205")
                     strWork = strWork & "," & RdOdbc("tb2_J201305")
@@ -1051,7 +1051,7 @@ Partial Public Class FPDCLASSjcsv
                     strWork = strWork & "," & RdOdbc("tb2_J201805")
                     strWork = strWork & "," & RdOdbc("tb2_J201905")
 
-                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb2_J201006")), "", If(RdOdbc("tb2_J201006") <> "", """" & RdOdbc("tb2_J201006") & """", "")))
+                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb2_J201006")), "", If(RdOdbc("tb2_J201006") <> "", """" & Replace(RdOdbc("tb2_J201006"), """", """""") & """", "")))
                     strWork = strWork & "," & RdOdbc("tb2_J201106")
                     strWork = strWork & "," & RdOdbc("tb2_J201206")
                     strWork = strWork & "," & RdOdbc("tb2_J201306")
@@ -1062,7 +1062,7 @@ Partial Public Class FPDCLASSjcsv
                     strWork = strWork & "," & RdOdbc("tb2_J201806")
                     strWork = strWork & "," & RdOdbc("tb2_J201906")
 
-                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb2_J201007")), "", If(RdOdbc("tb2_J201007") <> "", """" & RdOdbc("tb2_J201007") & """", "")))
+                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb2_J201007")), "", If(RdOdbc("tb2_J201007") <> "", """" & Replace(RdOdbc("tb2_J201007"), """", """""") & """", "")))
                     strWork = strWork & "," & RdOdbc("tb2_J201107")
                     strWork = strWork & "," & RdOdbc("tb2_J201207")
                     strWork = strWork & "," & RdOdbc("tb2_J201307")
@@ -1073,7 +1073,7 @@ Partial Public Class FPDCLASSjcsv
                     strWork = strWork & "," & RdOdbc("tb2_J201807")
                     strWork = strWork & "," & RdOdbc("tb2_J201907")
 
-                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb2_J201008")), "", If(RdOdbc("tb2_J201008") <> "", """" & RdOdbc("tb2_J201008") & """", "")))
+                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb2_J201008")), "", If(RdOdbc("tb2_J201008") <> "", """" & Replace(RdOdbc("tb2_J201008"), """", """""") & """", "")))
                     strWork = strWork & "," & RdOdbc("tb2_J201108")
                     strWork = strWork & "," & RdOdbc("tb2_J201208")
                     strWork = strWork & "," & RdOdbc("tb2_J201308")
@@ -1084,7 +1084,7 @@ Partial Public Class FPDCLASSjcsv
                     strWork = strWork & "," & RdOdbc("tb2_J201808")
                     strWork = strWork & "," & RdOdbc("tb2_J201908")
 
-                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb2_J201009")), "", If(RdOdbc("tb2_J201009") <> "", """" & RdOdbc("tb2_J201009") & """", "")))
+                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb2_J201009")), "", If(RdOdbc("tb2_J201009") <> "", """" & Replace(RdOdbc("tb2_J201009"), """", """""") & """", "")))
                     strWork = strWork & "," & RdOdbc("tb2_J201109")
                     strWork = strWork & "," & RdOdbc("tb2_J201209")
                     strWork = strWork & "," & RdOdbc("tb2_J201309")
@@ -1109,7 +1109,7 @@ Partial Public Class FPDCLASSjcsv
                     ' tb3 blocks have nine fields, because field 6 is not selected from tb3. The
                     ' truncated rate therefore follows field 5 directly, and the header skips
                     ' J3016, J3026 and so on to match.
-                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb3_J301001")), "", If(RdOdbc("tb3_J301001") <> "", """" & RdOdbc("tb3_J301001") & """", "")))
+                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb3_J301001")), "", If(RdOdbc("tb3_J301001") <> "", """" & Replace(RdOdbc("tb3_J301001"), """", """""") & """", "")))
                     strWork = strWork & "," & RdOdbc("tb3_J301101")
                     strWork = strWork & "," & RdOdbc("tb3_J301201")
                     strWork = strWork & "," & RdOdbc("tb3_J301301")
@@ -1119,7 +1119,7 @@ Partial Public Class FPDCLASSjcsv
                     strWork = strWork & "," & RdOdbc("tb3_J301801")
                     strWork = strWork & "," & RdOdbc("tb3_J301901")
 
-                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb3_J301002")), "", If(RdOdbc("tb3_J301002") <> "", """" & RdOdbc("tb3_J301002") & """", "")))
+                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb3_J301002")), "", If(RdOdbc("tb3_J301002") <> "", """" & Replace(RdOdbc("tb3_J301002"), """", """""") & """", "")))
                     strWork = strWork & "," & RdOdbc("tb3_J301102")
                     strWork = strWork & "," & RdOdbc("tb3_J301202")
                     strWork = strWork & "," & RdOdbc("tb3_J301302")
@@ -1129,7 +1129,7 @@ Partial Public Class FPDCLASSjcsv
                     strWork = strWork & "," & RdOdbc("tb3_J301802")
                     strWork = strWork & "," & RdOdbc("tb3_J301902")
 
-                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb3_J301003")), "", If(RdOdbc("tb3_J301003") <> "", """" & RdOdbc("tb3_J301003") & """", "")))
+                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb3_J301003")), "", If(RdOdbc("tb3_J301003") <> "", """" & Replace(RdOdbc("tb3_J301003"), """", """""") & """", "")))
                     strWork = strWork & "," & RdOdbc("tb3_J301103")
                     strWork = strWork & "," & RdOdbc("tb3_J301203")
                     strWork = strWork & "," & RdOdbc("tb3_J301303")
@@ -1139,7 +1139,7 @@ Partial Public Class FPDCLASSjcsv
                     strWork = strWork & "," & RdOdbc("tb3_J301803")
                     strWork = strWork & "," & RdOdbc("tb3_J301903")
 
-                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb3_J301004")), "", If(RdOdbc("tb3_J301004") <> "", """" & RdOdbc("tb3_J301004") & """", "")))
+                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb3_J301004")), "", If(RdOdbc("tb3_J301004") <> "", """" & Replace(RdOdbc("tb3_J301004"), """", """""") & """", "")))
                     strWork = strWork & "," & RdOdbc("tb3_J301104")
                     strWork = strWork & "," & RdOdbc("tb3_J301204")
                     strWork = strWork & "," & RdOdbc("tb3_J301304")
@@ -1149,7 +1149,7 @@ Partial Public Class FPDCLASSjcsv
                     strWork = strWork & "," & RdOdbc("tb3_J301804")
                     strWork = strWork & "," & RdOdbc("tb3_J301904")
 
-                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb3_J301005")), "", If(RdOdbc("tb3_J301005") <> "", """" & RdOdbc("tb3_J301005") & """", "")))
+                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb3_J301005")), "", If(RdOdbc("tb3_J301005") <> "", """" & Replace(RdOdbc("tb3_J301005"), """", """""") & """", "")))
                     strWork = strWork & "," & RdOdbc("tb3_J301105")
                     strWork = strWork & "," & RdOdbc("tb3_J301205")
                     strWork = strWork & "," & RdOdbc("tb3_J301305")
@@ -1159,7 +1159,7 @@ Partial Public Class FPDCLASSjcsv
                     strWork = strWork & "," & RdOdbc("tb3_J301805")
                     strWork = strWork & "," & RdOdbc("tb3_J301905")
 
-                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb3_J301006")), "", If(RdOdbc("tb3_J301006") <> "", """" & RdOdbc("tb3_J301006") & """", "")))
+                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb3_J301006")), "", If(RdOdbc("tb3_J301006") <> "", """" & Replace(RdOdbc("tb3_J301006"), """", """""") & """", "")))
                     strWork = strWork & "," & RdOdbc("tb3_J301106")
                     strWork = strWork & "," & RdOdbc("tb3_J301206")
                     strWork = strWork & "," & RdOdbc("tb3_J301306")
@@ -1169,7 +1169,7 @@ Partial Public Class FPDCLASSjcsv
                     strWork = strWork & "," & RdOdbc("tb3_J301806")
                     strWork = strWork & "," & RdOdbc("tb3_J301906")
 
-                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb3_J301007")), "", If(RdOdbc("tb3_J301007") <> "", """" & RdOdbc("tb3_J301007") & """", "")))
+                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb3_J301007")), "", If(RdOdbc("tb3_J301007") <> "", """" & Replace(RdOdbc("tb3_J301007"), """", """""") & """", "")))
                     strWork = strWork & "," & RdOdbc("tb3_J301107")
                     strWork = strWork & "," & RdOdbc("tb3_J301207")
                     strWork = strWork & "," & RdOdbc("tb3_J301307")
@@ -1179,7 +1179,7 @@ Partial Public Class FPDCLASSjcsv
                     strWork = strWork & "," & RdOdbc("tb3_J301807")
                     strWork = strWork & "," & RdOdbc("tb3_J301907")
 
-                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb3_J301008")), "", If(RdOdbc("tb3_J301008") <> "", """" & RdOdbc("tb3_J301008") & """", "")))
+                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb3_J301008")), "", If(RdOdbc("tb3_J301008") <> "", """" & Replace(RdOdbc("tb3_J301008"), """", """""") & """", "")))
                     strWork = strWork & "," & RdOdbc("tb3_J301108")
                     strWork = strWork & "," & RdOdbc("tb3_J301208")
                     strWork = strWork & "," & RdOdbc("tb3_J301308")
@@ -1189,7 +1189,7 @@ Partial Public Class FPDCLASSjcsv
                     strWork = strWork & "," & RdOdbc("tb3_J301808")
                     strWork = strWork & "," & RdOdbc("tb3_J301908")
 
-                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb3_J301009")), "", If(RdOdbc("tb3_J301009") <> "", """" & RdOdbc("tb3_J301009") & """", "")))
+                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb3_J301009")), "", If(RdOdbc("tb3_J301009") <> "", """" & Replace(RdOdbc("tb3_J301009"), """", """""") & """", "")))
                     strWork = strWork & "," & RdOdbc("tb3_J301109")
                     strWork = strWork & "," & RdOdbc("tb3_J301209")
                     strWork = strWork & "," & RdOdbc("tb3_J301309")
@@ -1211,7 +1211,7 @@ Partial Public Class FPDCLASSjcsv
 
                     ' tb4 mirrors tb3: nine fields per block, with the truncated rate after field
                     ' 5.
-                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb4_J401001")), "", If(RdOdbc("tb4_J401001") <> "", """" & RdOdbc("tb4_J401001") & """", "")))
+                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb4_J401001")), "", If(RdOdbc("tb4_J401001") <> "", """" & Replace(RdOdbc("tb4_J401001"), """", """""") & """", "")))
                     strWork = strWork & "," & RdOdbc("tb4_J401101")
                     strWork = strWork & "," & RdOdbc("tb4_J401201")
                     strWork = strWork & "," & RdOdbc("tb4_J401301")
@@ -1221,7 +1221,7 @@ Partial Public Class FPDCLASSjcsv
                     strWork = strWork & "," & RdOdbc("tb4_J401801")
                     strWork = strWork & "," & RdOdbc("tb4_J401901")
 
-                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb4_J401002")), "", If(RdOdbc("tb4_J401002") <> "", """" & RdOdbc("tb4_J401002") & """", "")))
+                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb4_J401002")), "", If(RdOdbc("tb4_J401002") <> "", """" & Replace(RdOdbc("tb4_J401002"), """", """""") & """", "")))
                     strWork = strWork & "," & RdOdbc("tb4_J401102")
                     strWork = strWork & "," & RdOdbc("tb4_J401202")
                     strWork = strWork & "," & RdOdbc("tb4_J401302")
@@ -1231,7 +1231,7 @@ Partial Public Class FPDCLASSjcsv
                     strWork = strWork & "," & RdOdbc("tb4_J401802")
                     strWork = strWork & "," & RdOdbc("tb4_J401902")
 
-                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb4_J401003")), "", If(RdOdbc("tb4_J401003") <> "", """" & RdOdbc("tb4_J401003") & """", "")))
+                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb4_J401003")), "", If(RdOdbc("tb4_J401003") <> "", """" & Replace(RdOdbc("tb4_J401003"), """", """""") & """", "")))
                     strWork = strWork & "," & RdOdbc("tb4_J401103")
                     strWork = strWork & "," & RdOdbc("tb4_J401203")
                     strWork = strWork & "," & RdOdbc("tb4_J401303")
@@ -1241,7 +1241,7 @@ Partial Public Class FPDCLASSjcsv
                     strWork = strWork & "," & RdOdbc("tb4_J401803")
                     strWork = strWork & "," & RdOdbc("tb4_J401903")
 
-                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb4_J401004")), "", If(RdOdbc("tb4_J401004") <> "", """" & RdOdbc("tb4_J401004") & """", "")))
+                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb4_J401004")), "", If(RdOdbc("tb4_J401004") <> "", """" & Replace(RdOdbc("tb4_J401004"), """", """""") & """", "")))
                     strWork = strWork & "," & RdOdbc("tb4_J401104")
                     strWork = strWork & "," & RdOdbc("tb4_J401204")
                     strWork = strWork & "," & RdOdbc("tb4_J401304")
@@ -1251,7 +1251,7 @@ Partial Public Class FPDCLASSjcsv
                     strWork = strWork & "," & RdOdbc("tb4_J401804")
                     strWork = strWork & "," & RdOdbc("tb4_J401904")
 
-                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb4_J401005")), "", If(RdOdbc("tb4_J401005") <> "", """" & RdOdbc("tb4_J401005") & """", "")))
+                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb4_J401005")), "", If(RdOdbc("tb4_J401005") <> "", """" & Replace(RdOdbc("tb4_J401005"), """", """""") & """", "")))
                     strWork = strWork & "," & RdOdbc("tb4_J401105")
                     strWork = strWork & "," & RdOdbc("tb4_J401205")
                     strWork = strWork & "," & RdOdbc("tb4_J401305")
@@ -1261,7 +1261,7 @@ Partial Public Class FPDCLASSjcsv
                     strWork = strWork & "," & RdOdbc("tb4_J401805")
                     strWork = strWork & "," & RdOdbc("tb4_J401905")
 
-                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb4_J401006")), "", If(RdOdbc("tb4_J401006") <> "", """" & RdOdbc("tb4_J401006") & """", "")))
+                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb4_J401006")), "", If(RdOdbc("tb4_J401006") <> "", """" & Replace(RdOdbc("tb4_J401006"), """", """""") & """", "")))
                     strWork = strWork & "," & RdOdbc("tb4_J401106")
                     strWork = strWork & "," & RdOdbc("tb4_J401206")
                     strWork = strWork & "," & RdOdbc("tb4_J401306")
@@ -1271,7 +1271,7 @@ Partial Public Class FPDCLASSjcsv
                     strWork = strWork & "," & RdOdbc("tb4_J401806")
                     strWork = strWork & "," & RdOdbc("tb4_J401906")
 
-                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb4_J401007")), "", If(RdOdbc("tb4_J401007") <> "", """" & RdOdbc("tb4_J401007") & """", "")))
+                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb4_J401007")), "", If(RdOdbc("tb4_J401007") <> "", """" & Replace(RdOdbc("tb4_J401007"), """", """""") & """", "")))
                     strWork = strWork & "," & RdOdbc("tb4_J401107")
                     strWork = strWork & "," & RdOdbc("tb4_J401207")
                     strWork = strWork & "," & RdOdbc("tb4_J401307")
@@ -1281,7 +1281,7 @@ Partial Public Class FPDCLASSjcsv
                     strWork = strWork & "," & RdOdbc("tb4_J401807")
                     strWork = strWork & "," & RdOdbc("tb4_J401907")
 
-                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb4_J401008")), "", If(RdOdbc("tb4_J401008") <> "", """" & RdOdbc("tb4_J401008") & """", "")))
+                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb4_J401008")), "", If(RdOdbc("tb4_J401008") <> "", """" & Replace(RdOdbc("tb4_J401008"), """", """""") & """", "")))
                     strWork = strWork & "," & RdOdbc("tb4_J401108")
                     strWork = strWork & "," & RdOdbc("tb4_J401208")
                     strWork = strWork & "," & RdOdbc("tb4_J401308")
@@ -1291,7 +1291,7 @@ Partial Public Class FPDCLASSjcsv
                     strWork = strWork & "," & RdOdbc("tb4_J401808")
                     strWork = strWork & "," & RdOdbc("tb4_J401908")
 
-                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb4_J401009")), "", If(RdOdbc("tb4_J401009") <> "", """" & RdOdbc("tb4_J401009") & """", "")))
+                    strWork = strWork & "," & (If(IsDBNull(RdOdbc("tb4_J401009")), "", If(RdOdbc("tb4_J401009") <> "", """" & Replace(RdOdbc("tb4_J401009"), """", """""") & """", "")))
                     strWork = strWork & "," & RdOdbc("tb4_J401109")
                     strWork = strWork & "," & RdOdbc("tb4_J401209")
                     strWork = strWork & "," & RdOdbc("tb4_J401309")

@@ -100,7 +100,7 @@ Partial Public Class FPDCLASSjcsv
                     csvstr += "," & Val(r("tb1_HCD")).ToString("000")
                     ' The name is quoted only when Refer finds one; otherwise the field is left
                     ' empty.
-                    csvstr += "," & If(Refer("保険者マスタ", "HNM", "TCD=" & r("tb1_TCD") & " AND " & "HCD" & "=" & r("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & r("tb1_TCD") & " AND " & "HCD" & "=" & r("tb1_HCD")) & """", "")
+                    csvstr += "," & If(Refer("保険者マスタ", "HNM", "TCD=" & r("tb1_TCD") & " AND " & "HCD" & "=" & r("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & r("tb1_TCD") & " AND " & "HCD" & "=" & r("tb1_HCD")), """", """""") & """", "")
 
                     csvstr += "," & r("tb1_J0011")
                     csvstr += "," & r("tb1_J0012")

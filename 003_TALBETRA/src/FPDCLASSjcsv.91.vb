@@ -303,7 +303,7 @@ Partial Public Class FPDCLASSjcsv
                     SQLw = SQLw & "," & Val(RS("tb1_HCD")).ToString("000")
                     ' The name is quoted only when the lookup returns text. If no name is found,
                     ' the field is left empty with no quotes, so the column count stays the same.
-                    SQLw = SQLw & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & RS("tb1_TCD") & " AND " & "HCD" & "=" & RS("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & RS("tb1_TCD") & " AND " & "HCD" & "=" & RS("tb1_HCD")) & """", "")
+                    SQLw = SQLw & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & RS("tb1_TCD") & " AND " & "HCD" & "=" & RS("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & RS("tb1_TCD") & " AND " & "HCD" & "=" & RS("tb1_HCD")), """", """""") & """", "")
                     ' This truncates toward zero at 8 decimals rather than rounding. For example,
                     ' 0.123456789 becomes 0.12345678 and -0.123456789 becomes -0.12345678.
                     SQLw = SQLw & "," & (Fix(Decimal.Parse(RS("tb1_J0001")) * 100000000) / 100000000).ToString("0.00000000")

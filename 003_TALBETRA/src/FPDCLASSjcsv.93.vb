@@ -328,7 +328,7 @@ Partial Public Class FPDCLASSjcsv
                     ' The name is looked up in 保険者マスタ by the row's TCD and HCD. It is quoted only
                     ' when the lookup gives a non-empty result; otherwise the field is left empty
                     ' and unquoted.
-                    stw = stw & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & myReader("tb1_TCD") & " AND " & "HCD" & "=" & myReader("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & myReader("tb1_TCD") & " AND " & "HCD" & "=" & myReader("tb1_HCD")) & """", "")
+                    stw = stw & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & myReader("tb1_TCD") & " AND " & "HCD" & "=" & myReader("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & myReader("tb1_TCD") & " AND " & "HCD" & "=" & myReader("tb1_HCD")), """", """""") & """", "")
 
                     ' The value is truncated toward zero at eight decimals, not rounded. For
                     ' example, 1.234567899 becomes 1.23456789 and -0.123456789 becomes

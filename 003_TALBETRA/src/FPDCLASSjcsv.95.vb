@@ -313,7 +313,7 @@ Partial Public Class FPDCLASSjcsv
                     ' Refer is called twice with the same condition, once to test and once to
                     ' write. The name is quoted only when it is non-empty, so a missing name
                     ' leaves an empty field between two commas.
-                    wNAIYOU = wNAIYOU & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & cmd.Item("tb1_TCD") & " AND " & "HCD" & "=" & cmd.Item("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & cmd.Item("tb1_TCD") & " AND " & "HCD" & "=" & cmd.Item("tb1_HCD")) & """", "")
+                    wNAIYOU = wNAIYOU & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & cmd.Item("tb1_TCD") & " AND " & "HCD" & "=" & cmd.Item("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & cmd.Item("tb1_TCD") & " AND " & "HCD" & "=" & cmd.Item("tb1_HCD")), """", """""") & """", "")
                     ' This truncates toward zero at 8 decimal places instead of rounding, then
                     ' always prints exactly 8 places. For example, 0.123456789 becomes 0.12345678,
                     ' -0.123456789 becomes -0.12345678, and 1.5 becomes 1.50000000.

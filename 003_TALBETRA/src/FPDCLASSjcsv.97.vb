@@ -318,7 +318,7 @@ Partial Public Class FPDCLASSjcsv
                     ' write. A non-empty name is quoted. A missing name leaves the field empty and
                     ' unquoted, so the column count stays the same.
                     wstr &= "," & If(Refer("保険者マスタ", "HNM", "TCD=" & sqldr("tb1_TCD") & " AND " & "HCD" & "=" & sqldr("tb1_HCD")) <> "",
-                                """" & Refer("保険者マスタ", "HNM", "TCD=" & sqldr("tb1_TCD") & " AND " & "HCD" & "=" & sqldr("tb1_HCD")) & """", "")
+                                """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & sqldr("tb1_TCD") & " AND " & "HCD" & "=" & sqldr("tb1_HCD")), """", """""") & """", "")
 
                     ' J0001 is truncated toward zero at eight decimals, then padded to exactly
                     ' eight. For example, 1.234567899 becomes 1.23456789, -0.123456789 becomes

@@ -331,7 +331,7 @@ Partial Public Class FPDCLASSjcsv
                     ' The name comes from 保険者マスタ by TCD and HCD and is quoted only when the lookup
                     ' returns text. An empty result leaves the field empty so the column count
                     ' stays the same.
-                    CSVWORK = CSVWORK & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & dbRT("tb1_TCD") & " AND " & "HCD" & "=" & dbRT("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & dbRT("tb1_TCD") & " AND " & "HCD" & "=" & dbRT("tb1_HCD")) & """", "")	'保険者名
+                    CSVWORK = CSVWORK & "," & If(Refer("保険者マスタ", "HNM", "TCD=" & dbRT("tb1_TCD") & " AND " & "HCD" & "=" & dbRT("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & dbRT("tb1_TCD") & " AND " & "HCD" & "=" & dbRT("tb1_HCD")), """", """""") & """", "")	'保険者名
                     ' Fix cuts toward zero rather than rounding. For example, 0.123456789 ×
                     ' 100000000 = 12345678.9, which becomes 12345678 and prints as 0.12345678.
                     ' Likewise -0.123456789 prints as -0.12345678.

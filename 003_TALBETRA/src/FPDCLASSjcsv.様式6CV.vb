@@ -81,13 +81,13 @@ Partial Public Class FPDCLASSjcsv
                 line.Append("""" & GetWareki2(r("tb1_NENDO"), "ggJJ年度") & """")
                 line.Append("," & Val(r("tb1_HCD")).ToString("000"))
                 Dim wHNM As String = 保険者名(r("tb1_TCD"), r("tb1_HCD"))
-                line.Append("," & If(wHNM <> "", """" & wHNM & """", ""))
+                line.Append("," & If(wHNM <> "", """" & Replace(wHNM, """", """""") & """", ""))
                 For i As Integer = 0 To 列.Count - 1
                     Dim v As Object = r(列(i))
                     If IsDBNull(v) Then
                         line.Append(",")
                     ElseIf 書式(i) = "q" Then
-                        line.Append("," & If(CStr(v) <> "", """" & v & """", ""))
+                        line.Append("," & If(CStr(v) <> "", """" & Replace(v, """", """""") & """", ""))
                     ElseIf 書式(i) = "f4" Then
                         line.Append("," & (Fix(CDec(v) * 10000) / 10000).ToString("0.0000"))
                     Else

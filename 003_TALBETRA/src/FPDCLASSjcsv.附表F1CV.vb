@@ -84,7 +84,7 @@ Partial Public Class FPDCLASSjcsv
                 '保険者番号・保険者名
                 line.Append("," & Val(r("tb1_HCD")).ToString("000"))
                 Dim wHNM As String = 保険者名(r("tb1_TCD"), r("tb1_HCD"))
-                line.Append("," & If(wHNM <> "", """" & wHNM & """", ""))
+                line.Append("," & If(wHNM <> "", """" & Replace(wHNM, """", """""") & """", ""))
                 'J0151 は小数８桁で切り捨て
                 line.Append("," & (Fix(合計値(合計, "J0151") * 100000000) / 100000000).ToString("0.00000000"))
 
@@ -96,7 +96,7 @@ Partial Public Class FPDCLASSjcsv
                                 line.Append(",")
                             ElseIf k = 0 Then
                                 '名称は文字があるときだけ括る
-                                line.Append("," & If(CStr(v) <> "", """" & v & """", ""))
+                                line.Append("," & If(CStr(v) <> "", """" & Replace(v, """", """""") & """", ""))
                             ElseIf k = 7 Then
                                 '割合は小数４桁で切り捨て
                                 line.Append("," & (Fix(CDec(v) * 10000) / 10000).ToString("0.0000"))

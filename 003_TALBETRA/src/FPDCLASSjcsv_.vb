@@ -843,7 +843,7 @@ Partial Public Class FPDCLASSjcsv
                     ' Column A3 is the insurer name from 保険者マスタ, matched on tb1's TCD and HCD. A
                     ' non-empty name is written in quotes, and an empty result gives an empty
                     ' field, so the column count stays the same either way.
-                    mOUT &= "," & If(Refer("保険者マスタ", "HNM", "TCD=" & RS("tb1_TCD") & " AND " & "HCD" & "=" & RS("tb1_HCD")) <> "", """" & Refer("保険者マスタ", "HNM", "TCD=" & RS("tb1_TCD") & " AND " & "HCD" & "=" & RS("tb1_HCD")) & """", "")          'A3
+                    mOUT &= "," & If(Refer("保険者マスタ", "HNM", "TCD=" & RS("tb1_TCD") & " AND " & "HCD" & "=" & RS("tb1_HCD")) <> "", """" & Replace(Refer("保険者マスタ", "HNM", "TCD=" & RS("tb1_TCD") & " AND " & "HCD" & "=" & RS("tb1_HCD")), """", """""") & """", "")          'A3
                     ' Column A4 is J0151 from JISY09F12 for this year, TCD and HCD. It is
                     ' truncated toward zero to eight decimals, not rounded. For example,
                     ' 0.123456789 becomes 0.12345678 and -0.123456789 becomes -0.12345678. Parsing
@@ -856,7 +856,7 @@ Partial Public Class FPDCLASSjcsv
                     ' empty value both become an empty field, and anything else is written inside
                     ' double quotes. The other fields of the group are added unquoted, as the
                     ' reader returns them.
-                    mOUT = mOUT & "," & If(IsDBNull(RS("tb1_J101001")), "", If(RS("tb1_J101001") <> "", """" & RS("tb1_J101001") & """", ""))     'S1
+                    mOUT = mOUT & "," & If(IsDBNull(RS("tb1_J101001")), "", If(RS("tb1_J101001") <> "", """" & Replace(RS("tb1_J101001"), """", """""") & """", ""))     'S1
                     mOUT = mOUT & "," & RS("tb1_J101101")     'S2
                     mOUT = mOUT & "," & RS("tb1_J101201")     'S3
                     mOUT = mOUT & "," & RS("tb1_J101301")     'S4
@@ -873,7 +873,7 @@ Partial Public Class FPDCLASSjcsv
                     mOUT = mOUT & "," & (Fix(Decimal.Parse(RS("tb1_J101701")) * 10000) / 10000).ToString("0.0000")     'S7
                     mOUT = mOUT & "," & RS("tb1_J101801")     'S8
                     mOUT = mOUT & "," & RS("tb1_J101901")     'S9
-                    mOUT = mOUT & "," & If(IsDBNull(RS("tb1_J101002")), "", If(RS("tb1_J101002") <> "", """" & RS("tb1_J101002") & """", ""))     'T1
+                    mOUT = mOUT & "," & If(IsDBNull(RS("tb1_J101002")), "", If(RS("tb1_J101002") <> "", """" & Replace(RS("tb1_J101002"), """", """""") & """", ""))     'T1
                     mOUT = mOUT & "," & RS("tb1_J101102")     'T2
                     mOUT = mOUT & "," & RS("tb1_J101202")     'T3
                     mOUT = mOUT & "," & RS("tb1_J101302")     'T4
@@ -883,7 +883,7 @@ Partial Public Class FPDCLASSjcsv
                     mOUT = mOUT & "," & (Fix(Decimal.Parse(RS("tb1_J101702")) * 10000) / 10000).ToString("0.0000")     'T7
                     mOUT = mOUT & "," & RS("tb1_J101802")     'T8
                     mOUT = mOUT & "," & RS("tb1_J101902")     'T9
-                    mOUT = mOUT & "," & If(IsDBNull(RS("tb1_J101003")), "", If(RS("tb1_J101003") <> "", """" & RS("tb1_J101003") & """", ""))     'U1
+                    mOUT = mOUT & "," & If(IsDBNull(RS("tb1_J101003")), "", If(RS("tb1_J101003") <> "", """" & Replace(RS("tb1_J101003"), """", """""") & """", ""))     'U1
                     mOUT = mOUT & "," & RS("tb1_J101103")     'U2
                     mOUT = mOUT & "," & RS("tb1_J101203")     'U3
                     mOUT = mOUT & "," & RS("tb1_J101303")     'U4
@@ -893,7 +893,7 @@ Partial Public Class FPDCLASSjcsv
                     mOUT = mOUT & "," & (Fix(Decimal.Parse(RS("tb1_J101703")) * 10000) / 10000).ToString("0.0000")     'U7
                     mOUT = mOUT & "," & RS("tb1_J101803")     'U8
                     mOUT = mOUT & "," & RS("tb1_J101903")     'U9
-                    mOUT = mOUT & "," & If(IsDBNull(RS("tb1_J101004")), "", If(RS("tb1_J101004") <> "", """" & RS("tb1_J101004") & """", ""))     'V1
+                    mOUT = mOUT & "," & If(IsDBNull(RS("tb1_J101004")), "", If(RS("tb1_J101004") <> "", """" & Replace(RS("tb1_J101004"), """", """""") & """", ""))     'V1
                     mOUT = mOUT & "," & RS("tb1_J101104")     'V2
                     mOUT = mOUT & "," & RS("tb1_J101204")     'V3
                     mOUT = mOUT & "," & RS("tb1_J101304")     'V4
@@ -903,7 +903,7 @@ Partial Public Class FPDCLASSjcsv
                     mOUT = mOUT & "," & (Fix(Decimal.Parse(RS("tb1_J101704")) * 10000) / 10000).ToString("0.0000")     'V7
                     mOUT = mOUT & "," & RS("tb1_J101804")     'V8
                     mOUT = mOUT & "," & RS("tb1_J101904")     'V9
-                    mOUT = mOUT & "," & If(IsDBNull(RS("tb1_J101005")), "", If(RS("tb1_J101005") <> "", """" & RS("tb1_J101005") & """", ""))     'W1
+                    mOUT = mOUT & "," & If(IsDBNull(RS("tb1_J101005")), "", If(RS("tb1_J101005") <> "", """" & Replace(RS("tb1_J101005"), """", """""") & """", ""))     'W1
                     mOUT = mOUT & "," & RS("tb1_J101105")     'W2
                     mOUT = mOUT & "," & RS("tb1_J101205")     'W3
                     mOUT = mOUT & "," & RS("tb1_J101305")     'W4
@@ -913,7 +913,7 @@ Partial Public Class FPDCLASSjcsv
                     mOUT = mOUT & "," & (Fix(Decimal.Parse(RS("tb1_J101705")) * 10000) / 10000).ToString("0.0000")     'W7
                     mOUT = mOUT & "," & RS("tb1_J101805")     'W8
                     mOUT = mOUT & "," & RS("tb1_J101905")     'W9
-                    mOUT = mOUT & "," & If(IsDBNull(RS("tb1_J101006")), "", If(RS("tb1_J101006") <> "", """" & RS("tb1_J101006") & """", ""))     'X1
+                    mOUT = mOUT & "," & If(IsDBNull(RS("tb1_J101006")), "", If(RS("tb1_J101006") <> "", """" & Replace(RS("tb1_J101006"), """", """""") & """", ""))     'X1
                     mOUT = mOUT & "," & RS("tb1_J101106")     'X2
                     mOUT = mOUT & "," & RS("tb1_J101206")     'X3
                     mOUT = mOUT & "," & RS("tb1_J101306")     'X4
@@ -923,7 +923,7 @@ Partial Public Class FPDCLASSjcsv
                     mOUT = mOUT & "," & (Fix(Decimal.Parse(RS("tb1_J101706")) * 10000) / 10000).ToString("0.0000")     'X7
                     mOUT = mOUT & "," & RS("tb1_J101806")     'X8
                     mOUT = mOUT & "," & RS("tb1_J101906")     'X9
-                    mOUT = mOUT & "," & If(IsDBNull(RS("tb1_J101007")), "", If(RS("tb1_J101007") <> "", """" & RS("tb1_J101007") & """", ""))     'Y1
+                    mOUT = mOUT & "," & If(IsDBNull(RS("tb1_J101007")), "", If(RS("tb1_J101007") <> "", """" & Replace(RS("tb1_J101007"), """", """""") & """", ""))     'Y1
                     mOUT = mOUT & "," & RS("tb1_J101107")     'Y2
                     mOUT = mOUT & "," & RS("tb1_J101207")     'Y3
                     mOUT = mOUT & "," & RS("tb1_J101307")     'Y4
@@ -933,7 +933,7 @@ Partial Public Class FPDCLASSjcsv
                     mOUT = mOUT & "," & (Fix(Decimal.Parse(RS("tb1_J101707")) * 10000) / 10000).ToString("0.0000")     'Y7
                     mOUT = mOUT & "," & RS("tb1_J101807")     'Y8
                     mOUT = mOUT & "," & RS("tb1_J101907")     'Y9
-                    mOUT = mOUT & "," & If(IsDBNull(RS("tb1_J101008")), "", If(RS("tb1_J101008") <> "", """" & RS("tb1_J101008") & """", ""))     'Z1
+                    mOUT = mOUT & "," & If(IsDBNull(RS("tb1_J101008")), "", If(RS("tb1_J101008") <> "", """" & Replace(RS("tb1_J101008"), """", """""") & """", ""))     'Z1
                     mOUT = mOUT & "," & RS("tb1_J101108")     'Z2
                     mOUT = mOUT & "," & RS("tb1_J101208")     'Z3
                     mOUT = mOUT & "," & RS("tb1_J101308")     'Z4
@@ -943,7 +943,7 @@ Partial Public Class FPDCLASSjcsv
                     mOUT = mOUT & "," & (Fix(Decimal.Parse(RS("tb1_J101708")) * 10000) / 10000).ToString("0.0000")     'Z7
                     mOUT = mOUT & "," & RS("tb1_J101808")     'Z8
                     mOUT = mOUT & "," & RS("tb1_J101908")     'Z9
-                    mOUT = mOUT & "," & If(IsDBNull(RS("tb1_J101009")), "", If(RS("tb1_J101009") <> "", """" & RS("tb1_J101009") & """", ""))     'AA1
+                    mOUT = mOUT & "," & If(IsDBNull(RS("tb1_J101009")), "", If(RS("tb1_J101009") <> "", """" & Replace(RS("tb1_J101009"), """", """""") & """", ""))     'AA1
                     mOUT = mOUT & "," & RS("tb1_J101109")     'AA2
                     mOUT = mOUT & "," & RS("tb1_J101209")     'AA3
                     mOUT = mOUT & "," & RS("tb1_J101309")     'AA4
@@ -973,7 +973,7 @@ Partial Public Class FPDCLASSjcsv
 
                     ' Block 2 takes the same ten-field layout from tb2. The S to AI labels start
                     ' again in each block; the values here fall under headers J2010 to J2099.
-                    mOUT = mOUT & "," & If(IsDBNull(RS("tb2_J201001")), "", If(RS("tb2_J201001") <> "", """" & RS("tb2_J201001") & """", ""))     'S1
+                    mOUT = mOUT & "," & If(IsDBNull(RS("tb2_J201001")), "", If(RS("tb2_J201001") <> "", """" & Replace(RS("tb2_J201001"), """", """""") & """", ""))     'S1
                     mOUT = mOUT & "," & RS("tb2_J201101")     'S2
                     mOUT = mOUT & "," & RS("tb2_J201201")     'S3
                     mOUT = mOUT & "," & RS("tb2_J201301")     'S4
@@ -985,7 +985,7 @@ Partial Public Class FPDCLASSjcsv
                     mOUT = mOUT & "," & (Fix(Decimal.Parse(RS("tb2_J201701")) * 10000) / 10000).ToString("0.0000")     'S7
                     mOUT = mOUT & "," & RS("tb2_J201801")     'S8
                     mOUT = mOUT & "," & RS("tb2_J201901")     'S9
-                    mOUT = mOUT & "," & If(IsDBNull(RS("tb2_J201002")), "", If(RS("tb2_J201002") <> "", """" & RS("tb2_J201002") & """", ""))     'T1
+                    mOUT = mOUT & "," & If(IsDBNull(RS("tb2_J201002")), "", If(RS("tb2_J201002") <> "", """" & Replace(RS("tb2_J201002"), """", """""") & """", ""))     'T1
                     mOUT = mOUT & "," & RS("tb2_J201102")     'T2
                     mOUT = mOUT & "," & RS("tb2_J201202")     'T3
                     mOUT = mOUT & "," & RS("tb2_J201302")     'T4
@@ -995,7 +995,7 @@ Partial Public Class FPDCLASSjcsv
                     mOUT = mOUT & "," & (Fix(Decimal.Parse(RS("tb2_J201702")) * 10000) / 10000).ToString("0.0000")     'T7
                     mOUT = mOUT & "," & RS("tb2_J201802")     'T8
                     mOUT = mOUT & "," & RS("tb2_J201902")     'T9
-                    mOUT = mOUT & "," & If(IsDBNull(RS("tb2_J201003")), "", If(RS("tb2_J201003") <> "", """" & RS("tb2_J201003") & """", ""))     'U1
+                    mOUT = mOUT & "," & If(IsDBNull(RS("tb2_J201003")), "", If(RS("tb2_J201003") <> "", """" & Replace(RS("tb2_J201003"), """", """""") & """", ""))     'U1
                     mOUT = mOUT & "," & RS("tb2_J201103")     'U2
                     mOUT = mOUT & "," & RS("tb2_J201203")     'U3
                     mOUT = mOUT & "," & RS("tb2_J201303")     'U4
@@ -1005,7 +1005,7 @@ Partial Public Class FPDCLASSjcsv
                     mOUT = mOUT & "," & (Fix(Decimal.Parse(RS("tb2_J201703")) * 10000) / 10000).ToString("0.0000")     'U7
                     mOUT = mOUT & "," & RS("tb2_J201803")     'U8
                     mOUT = mOUT & "," & RS("tb2_J201903")     'U9
-                    mOUT = mOUT & "," & If(IsDBNull(RS("tb2_J201004")), "", If(RS("tb2_J201004") <> "", """" & RS("tb2_J201004") & """", ""))     'V1
+                    mOUT = mOUT & "," & If(IsDBNull(RS("tb2_J201004")), "", If(RS("tb2_J201004") <> "", """" & Replace(RS("tb2_J201004"), """", """""") & """", ""))     'V1
                     mOUT = mOUT & "," & RS("tb2_J201104")     'V2
                     mOUT = mOUT & "," & RS("tb2_J201204")     'V3
                     mOUT = mOUT & "," & RS("tb2_J201304")     'V4
@@ -1015,7 +1015,7 @@ Partial Public Class FPDCLASSjcsv
                     mOUT = mOUT & "," & (Fix(Decimal.Parse(RS("tb2_J201704")) * 10000) / 10000).ToString("0.0000")     'V7
                     mOUT = mOUT & "," & RS("tb2_J201804")     'V8
                     mOUT = mOUT & "," & RS("tb2_J201904")     'V9
-                    mOUT = mOUT & "," & If(IsDBNull(RS("tb2_J201005")), "", If(RS("tb2_J201005") <> "", """" & RS("tb2_J201005") & """", ""))     'W1
+                    mOUT = mOUT & "," & If(IsDBNull(RS("tb2_J201005")), "", If(RS("tb2_J201005") <> "", """" & Replace(RS("tb2_J201005"), """", """""") & """", ""))     'W1
                     mOUT = mOUT & "," & RS("tb2_J201105")     'W2
                     mOUT = mOUT & "," & RS("tb2_J201205")     'W3
                     mOUT = mOUT & "," & RS("tb2_J201305")     'W4
@@ -1025,7 +1025,7 @@ Partial Public Class FPDCLASSjcsv
                     mOUT = mOUT & "," & (Fix(Decimal.Parse(RS("tb2_J201705")) * 10000) / 10000).ToString("0.0000")     'W7
                     mOUT = mOUT & "," & RS("tb2_J201805")     'W8
                     mOUT = mOUT & "," & RS("tb2_J201905")     'W9
-                    mOUT = mOUT & "," & If(IsDBNull(RS("tb2_J201006")), "", If(RS("tb2_J201006") <> "", """" & RS("tb2_J201006") & """", ""))     'X1
+                    mOUT = mOUT & "," & If(IsDBNull(RS("tb2_J201006")), "", If(RS("tb2_J201006") <> "", """" & Replace(RS("tb2_J201006"), """", """""") & """", ""))     'X1
                     mOUT = mOUT & "," & RS("tb2_J201106")     'X2
                     mOUT = mOUT & "," & RS("tb2_J201206")     'X3
                     mOUT = mOUT & "," & RS("tb2_J201306")     'X4
@@ -1035,7 +1035,7 @@ Partial Public Class FPDCLASSjcsv
                     mOUT = mOUT & "," & (Fix(Decimal.Parse(RS("tb2_J201706")) * 10000) / 10000).ToString("0.0000")     'X7
                     mOUT = mOUT & "," & RS("tb2_J201806")     'X8
                     mOUT = mOUT & "," & RS("tb2_J201906")     'X9
-                    mOUT = mOUT & "," & If(IsDBNull(RS("tb2_J201007")), "", If(RS("tb2_J201007") <> "", """" & RS("tb2_J201007") & """", ""))     'Y1
+                    mOUT = mOUT & "," & If(IsDBNull(RS("tb2_J201007")), "", If(RS("tb2_J201007") <> "", """" & Replace(RS("tb2_J201007"), """", """""") & """", ""))     'Y1
                     mOUT = mOUT & "," & RS("tb2_J201107")     'Y2
                     mOUT = mOUT & "," & RS("tb2_J201207")     'Y3
                     mOUT = mOUT & "," & RS("tb2_J201307")     'Y4
@@ -1045,7 +1045,7 @@ Partial Public Class FPDCLASSjcsv
                     mOUT = mOUT & "," & (Fix(Decimal.Parse(RS("tb2_J201707")) * 10000) / 10000).ToString("0.0000")     'Y7
                     mOUT = mOUT & "," & RS("tb2_J201807")     'Y8
                     mOUT = mOUT & "," & RS("tb2_J201907")     'Y9
-                    mOUT = mOUT & "," & If(IsDBNull(RS("tb2_J201008")), "", If(RS("tb2_J201008") <> "", """" & RS("tb2_J201008") & """", ""))     'Z1
+                    mOUT = mOUT & "," & If(IsDBNull(RS("tb2_J201008")), "", If(RS("tb2_J201008") <> "", """" & Replace(RS("tb2_J201008"), """", """""") & """", ""))     'Z1
                     mOUT = mOUT & "," & RS("tb2_J201108")     'Z2
                     mOUT = mOUT & "," & RS("tb2_J201208")     'Z3
                     mOUT = mOUT & "," & RS("tb2_J201308")     'Z4
@@ -1055,7 +1055,7 @@ Partial Public Class FPDCLASSjcsv
                     mOUT = mOUT & "," & (Fix(Decimal.Parse(RS("tb2_J201708")) * 10000) / 10000).ToString("0.0000")     'Z7
                     mOUT = mOUT & "," & RS("tb2_J201808")     'Z8
                     mOUT = mOUT & "," & RS("tb2_J201908")     'Z9
-                    mOUT = mOUT & "," & If(IsDBNull(RS("tb2_J201009")), "", If(RS("tb2_J201009") <> "", """" & RS("tb2_J201009") & """", ""))     'AA1
+                    mOUT = mOUT & "," & If(IsDBNull(RS("tb2_J201009")), "", If(RS("tb2_J201009") <> "", """" & Replace(RS("tb2_J201009"), """", """""") & """", ""))     'AA1
                     mOUT = mOUT & "," & RS("tb2_J201109")     'AA2
                     mOUT = mOUT & "," & RS("tb2_J201209")     'AA3
                     mOUT = mOUT & "," & RS("tb2_J201309")     'AA4
@@ -1080,7 +1080,7 @@ Partial Public Class FPDCLASSjcsv
 
                     ' Blocks 3 and 4 go straight from field 5 to field 7, nine values per group.
                     ' So field 7 here sits under header J30g7, for example J3017 for group 01.
-                    mOUT = mOUT & "," & If(IsDBNull(RS("tb3_J301001")), "", If(RS("tb3_J301001") <> "", """" & RS("tb3_J301001") & """", ""))     'S1
+                    mOUT = mOUT & "," & If(IsDBNull(RS("tb3_J301001")), "", If(RS("tb3_J301001") <> "", """" & Replace(RS("tb3_J301001"), """", """""") & """", ""))     'S1
                     mOUT = mOUT & "," & RS("tb3_J301101")     'S2
                     mOUT = mOUT & "," & RS("tb3_J301201")     'S3
                     mOUT = mOUT & "," & RS("tb3_J301301")     'S4
@@ -1091,7 +1091,7 @@ Partial Public Class FPDCLASSjcsv
                     mOUT = mOUT & "," & (Fix(Decimal.Parse(RS("tb3_J301701")) * 10000) / 10000).ToString("0.0000")     'S7
                     mOUT = mOUT & "," & RS("tb3_J301801")     'S8
                     mOUT = mOUT & "," & RS("tb3_J301901")     'S9
-                    mOUT = mOUT & "," & If(IsDBNull(RS("tb3_J301002")), "", If(RS("tb3_J301002") <> "", """" & RS("tb3_J301002") & """", ""))     'T1
+                    mOUT = mOUT & "," & If(IsDBNull(RS("tb3_J301002")), "", If(RS("tb3_J301002") <> "", """" & Replace(RS("tb3_J301002"), """", """""") & """", ""))     'T1
                     mOUT = mOUT & "," & RS("tb3_J301102")     'T2
                     mOUT = mOUT & "," & RS("tb3_J301202")     'T3
                     mOUT = mOUT & "," & RS("tb3_J301302")     'T4
@@ -1100,7 +1100,7 @@ Partial Public Class FPDCLASSjcsv
                     mOUT = mOUT & "," & (Fix(Decimal.Parse(RS("tb3_J301702")) * 10000) / 10000).ToString("0.0000")     'T7
                     mOUT = mOUT & "," & RS("tb3_J301802")     'T8
                     mOUT = mOUT & "," & RS("tb3_J301902")     'T9
-                    mOUT = mOUT & "," & If(IsDBNull(RS("tb3_J301003")), "", If(RS("tb3_J301003") <> "", """" & RS("tb3_J301003") & """", ""))     'U1
+                    mOUT = mOUT & "," & If(IsDBNull(RS("tb3_J301003")), "", If(RS("tb3_J301003") <> "", """" & Replace(RS("tb3_J301003"), """", """""") & """", ""))     'U1
                     mOUT = mOUT & "," & RS("tb3_J301103")     'U2
                     mOUT = mOUT & "," & RS("tb3_J301203")     'U3
                     mOUT = mOUT & "," & RS("tb3_J301303")     'U4
@@ -1109,7 +1109,7 @@ Partial Public Class FPDCLASSjcsv
                     mOUT = mOUT & "," & (Fix(Decimal.Parse(RS("tb3_J301703")) * 10000) / 10000).ToString("0.0000")     'U7
                     mOUT = mOUT & "," & RS("tb3_J301803")     'U8
                     mOUT = mOUT & "," & RS("tb3_J301903")     'U9
-                    mOUT = mOUT & "," & If(IsDBNull(RS("tb3_J301004")), "", If(RS("tb3_J301004") <> "", """" & RS("tb3_J301004") & """", ""))     'V1
+                    mOUT = mOUT & "," & If(IsDBNull(RS("tb3_J301004")), "", If(RS("tb3_J301004") <> "", """" & Replace(RS("tb3_J301004"), """", """""") & """", ""))     'V1
                     mOUT = mOUT & "," & RS("tb3_J301104")     'V2
                     mOUT = mOUT & "," & RS("tb3_J301204")     'V3
                     mOUT = mOUT & "," & RS("tb3_J301304")     'V4
@@ -1118,7 +1118,7 @@ Partial Public Class FPDCLASSjcsv
                     mOUT = mOUT & "," & (Fix(Decimal.Parse(RS("tb3_J301704")) * 10000) / 10000).ToString("0.0000")     'V7
                     mOUT = mOUT & "," & RS("tb3_J301804")     'V8
                     mOUT = mOUT & "," & RS("tb3_J301904")     'V9
-                    mOUT = mOUT & "," & If(IsDBNull(RS("tb3_J301005")), "", If(RS("tb3_J301005") <> "", """" & RS("tb3_J301005") & """", ""))     'W1
+                    mOUT = mOUT & "," & If(IsDBNull(RS("tb3_J301005")), "", If(RS("tb3_J301005") <> "", """" & Replace(RS("tb3_J301005"), """", """""") & """", ""))     'W1
                     mOUT = mOUT & "," & RS("tb3_J301105")     'W2
                     mOUT = mOUT & "," & RS("tb3_J301205")     'W3
                     mOUT = mOUT & "," & RS("tb3_J301305")     'W4
@@ -1127,7 +1127,7 @@ Partial Public Class FPDCLASSjcsv
                     mOUT = mOUT & "," & (Fix(Decimal.Parse(RS("tb3_J301705")) * 10000) / 10000).ToString("0.0000")     'W7
                     mOUT = mOUT & "," & RS("tb3_J301805")     'W8
                     mOUT = mOUT & "," & RS("tb3_J301905")     'W9
-                    mOUT = mOUT & "," & If(IsDBNull(RS("tb3_J301006")), "", If(RS("tb3_J301006") <> "", """" & RS("tb3_J301006") & """", ""))     'X1
+                    mOUT = mOUT & "," & If(IsDBNull(RS("tb3_J301006")), "", If(RS("tb3_J301006") <> "", """" & Replace(RS("tb3_J301006"), """", """""") & """", ""))     'X1
                     mOUT = mOUT & "," & RS("tb3_J301106")     'X2
                     mOUT = mOUT & "," & RS("tb3_J301206")     'X3
                     mOUT = mOUT & "," & RS("tb3_J301306")     'X4
@@ -1136,7 +1136,7 @@ Partial Public Class FPDCLASSjcsv
                     mOUT = mOUT & "," & (Fix(Decimal.Parse(RS("tb3_J301706")) * 10000) / 10000).ToString("0.0000")     'X7
                     mOUT = mOUT & "," & RS("tb3_J301806")     'X8
                     mOUT = mOUT & "," & RS("tb3_J301906")     'X9
-                    mOUT = mOUT & "," & If(IsDBNull(RS("tb3_J301007")), "", If(RS("tb3_J301007") <> "", """" & RS("tb3_J301007") & """", ""))     'Y1
+                    mOUT = mOUT & "," & If(IsDBNull(RS("tb3_J301007")), "", If(RS("tb3_J301007") <> "", """" & Replace(RS("tb3_J301007"), """", """""") & """", ""))     'Y1
                     mOUT = mOUT & "," & RS("tb3_J301107")     'Y2
                     mOUT = mOUT & "," & RS("tb3_J301207")     'Y3
                     mOUT = mOUT & "," & RS("tb3_J301307")     'Y4
@@ -1145,7 +1145,7 @@ Partial Public Class FPDCLASSjcsv
                     mOUT = mOUT & "," & (Fix(Decimal.Parse(RS("tb3_J301707")) * 10000) / 10000).ToString("0.0000")     'Y7
                     mOUT = mOUT & "," & RS("tb3_J301807")     'Y8
                     mOUT = mOUT & "," & RS("tb3_J301907")     'Y9
-                    mOUT = mOUT & "," & If(IsDBNull(RS("tb3_J301008")), "", If(RS("tb3_J301008") <> "", """" & RS("tb3_J301008") & """", ""))     'Z1
+                    mOUT = mOUT & "," & If(IsDBNull(RS("tb3_J301008")), "", If(RS("tb3_J301008") <> "", """" & Replace(RS("tb3_J301008"), """", """""") & """", ""))     'Z1
                     mOUT = mOUT & "," & RS("tb3_J301108")     'Z2
                     mOUT = mOUT & "," & RS("tb3_J301208")     'Z3
                     mOUT = mOUT & "," & RS("tb3_J301308")     'Z4
@@ -1154,7 +1154,7 @@ Partial Public Class FPDCLASSjcsv
                     mOUT = mOUT & "," & (Fix(Decimal.Parse(RS("tb3_J301708")) * 10000) / 10000).ToString("0.0000")     'Z7
                     mOUT = mOUT & "," & RS("tb3_J301808")     'Z8
                     mOUT = mOUT & "," & RS("tb3_J301908")     'Z9
-                    mOUT = mOUT & "," & If(IsDBNull(RS("tb3_J301009")), "", If(RS("tb3_J301009") <> "", """" & RS("tb3_J301009") & """", ""))     'AA1
+                    mOUT = mOUT & "," & If(IsDBNull(RS("tb3_J301009")), "", If(RS("tb3_J301009") <> "", """" & Replace(RS("tb3_J301009"), """", """""") & """", ""))     'AA1
                     mOUT = mOUT & "," & RS("tb3_J301109")     'AA2
                     mOUT = mOUT & "," & RS("tb3_J301209")     'AA3
                     mOUT = mOUT & "," & RS("tb3_J301309")     'AA4
@@ -1177,7 +1177,7 @@ Partial Public Class FPDCLASSjcsv
 
                     ' Block 4 uses the same nine-field layout as block 3, taken from tb4 and
                     ' written under headers J4010 to J4099.
-                    mOUT = mOUT & "," & If(IsDBNull(RS("tb4_J401001")), "", If(RS("tb4_J401001") <> "", """" & RS("tb4_J401001") & """", ""))     'S1
+                    mOUT = mOUT & "," & If(IsDBNull(RS("tb4_J401001")), "", If(RS("tb4_J401001") <> "", """" & Replace(RS("tb4_J401001"), """", """""") & """", ""))     'S1
                     mOUT = mOUT & "," & RS("tb4_J401101")     'S2
                     mOUT = mOUT & "," & RS("tb4_J401201")     'S3
                     mOUT = mOUT & "," & RS("tb4_J401301")     'S4
@@ -1188,7 +1188,7 @@ Partial Public Class FPDCLASSjcsv
                     mOUT = mOUT & "," & (Fix(Decimal.Parse(RS("tb4_J401701")) * 10000) / 10000).ToString("0.0000")     'S7
                     mOUT = mOUT & "," & RS("tb4_J401801")     'S8
                     mOUT = mOUT & "," & RS("tb4_J401901")     'S9
-                    mOUT = mOUT & "," & If(IsDBNull(RS("tb4_J401002")), "", If(RS("tb4_J401002") <> "", """" & RS("tb4_J401002") & """", ""))     'T1
+                    mOUT = mOUT & "," & If(IsDBNull(RS("tb4_J401002")), "", If(RS("tb4_J401002") <> "", """" & Replace(RS("tb4_J401002"), """", """""") & """", ""))     'T1
                     mOUT = mOUT & "," & RS("tb4_J401102")     'T2
                     mOUT = mOUT & "," & RS("tb4_J401202")     'T3
                     mOUT = mOUT & "," & RS("tb4_J401302")     'T4
@@ -1197,7 +1197,7 @@ Partial Public Class FPDCLASSjcsv
                     mOUT = mOUT & "," & (Fix(Decimal.Parse(RS("tb4_J401702")) * 10000) / 10000).ToString("0.0000")     'T7
                     mOUT = mOUT & "," & RS("tb4_J401802")     'T8
                     mOUT = mOUT & "," & RS("tb4_J401902")     'T9
-                    mOUT = mOUT & "," & If(IsDBNull(RS("tb4_J401003")), "", If(RS("tb4_J401003") <> "", """" & RS("tb4_J401003") & """", ""))     'U1
+                    mOUT = mOUT & "," & If(IsDBNull(RS("tb4_J401003")), "", If(RS("tb4_J401003") <> "", """" & Replace(RS("tb4_J401003"), """", """""") & """", ""))     'U1
                     mOUT = mOUT & "," & RS("tb4_J401103")     'U2
                     mOUT = mOUT & "," & RS("tb4_J401203")     'U3
                     mOUT = mOUT & "," & RS("tb4_J401303")     'U4
@@ -1206,7 +1206,7 @@ Partial Public Class FPDCLASSjcsv
                     mOUT = mOUT & "," & (Fix(Decimal.Parse(RS("tb4_J401703")) * 10000) / 10000).ToString("0.0000")     'U7
                     mOUT = mOUT & "," & RS("tb4_J401803")     'U8
                     mOUT = mOUT & "," & RS("tb4_J401903")     'U9
-                    mOUT = mOUT & "," & If(IsDBNull(RS("tb4_J401004")), "", If(RS("tb4_J401004") <> "", """" & RS("tb4_J401004") & """", ""))     'V1
+                    mOUT = mOUT & "," & If(IsDBNull(RS("tb4_J401004")), "", If(RS("tb4_J401004") <> "", """" & Replace(RS("tb4_J401004"), """", """""") & """", ""))     'V1
                     mOUT = mOUT & "," & RS("tb4_J401104")     'V2
                     mOUT = mOUT & "," & RS("tb4_J401204")     'V3
                     mOUT = mOUT & "," & RS("tb4_J401304")     'V4
@@ -1215,7 +1215,7 @@ Partial Public Class FPDCLASSjcsv
                     mOUT = mOUT & "," & (Fix(Decimal.Parse(RS("tb4_J401704")) * 10000) / 10000).ToString("0.0000")     'V7
                     mOUT = mOUT & "," & RS("tb4_J401804")     'V8
                     mOUT = mOUT & "," & RS("tb4_J401904")     'V9
-                    mOUT = mOUT & "," & If(IsDBNull(RS("tb4_J401005")), "", If(RS("tb4_J401005") <> "", """" & RS("tb4_J401005") & """", ""))     'W1
+                    mOUT = mOUT & "," & If(IsDBNull(RS("tb4_J401005")), "", If(RS("tb4_J401005") <> "", """" & Replace(RS("tb4_J401005"), """", """""") & """", ""))     'W1
                     mOUT = mOUT & "," & RS("tb4_J401105")     'W2
                     mOUT = mOUT & "," & RS("tb4_J401205")     'W3
                     mOUT = mOUT & "," & RS("tb4_J401305")     'W4
@@ -1224,7 +1224,7 @@ Partial Public Class FPDCLASSjcsv
                     mOUT = mOUT & "," & (Fix(Decimal.Parse(RS("tb4_J401705")) * 10000) / 10000).ToString("0.0000")     'W7
                     mOUT = mOUT & "," & RS("tb4_J401805")     'W8
                     mOUT = mOUT & "," & RS("tb4_J401905")     'W9
-                    mOUT = mOUT & "," & If(IsDBNull(RS("tb4_J401006")), "", If(RS("tb4_J401006") <> "", """" & RS("tb4_J401006") & """", ""))     'X1
+                    mOUT = mOUT & "," & If(IsDBNull(RS("tb4_J401006")), "", If(RS("tb4_J401006") <> "", """" & Replace(RS("tb4_J401006"), """", """""") & """", ""))     'X1
                     mOUT = mOUT & "," & RS("tb4_J401106")     'X2
                     mOUT = mOUT & "," & RS("tb4_J401206")     'X3
                     mOUT = mOUT & "," & RS("tb4_J401306")     'X4
@@ -1233,7 +1233,7 @@ Partial Public Class FPDCLASSjcsv
                     mOUT = mOUT & "," & (Fix(Decimal.Parse(RS("tb4_J401706")) * 10000) / 10000).ToString("0.0000")     'X7
                     mOUT = mOUT & "," & RS("tb4_J401806")     'X8
                     mOUT = mOUT & "," & RS("tb4_J401906")     'X9
-                    mOUT = mOUT & "," & If(IsDBNull(RS("tb4_J401007")), "", If(RS("tb4_J401007") <> "", """" & RS("tb4_J401007") & """", ""))     'Y1
+                    mOUT = mOUT & "," & If(IsDBNull(RS("tb4_J401007")), "", If(RS("tb4_J401007") <> "", """" & Replace(RS("tb4_J401007"), """", """""") & """", ""))     'Y1
                     mOUT = mOUT & "," & RS("tb4_J401107")     'Y2
                     mOUT = mOUT & "," & RS("tb4_J401207")     'Y3
                     mOUT = mOUT & "," & RS("tb4_J401307")     'Y4
@@ -1242,7 +1242,7 @@ Partial Public Class FPDCLASSjcsv
                     mOUT = mOUT & "," & (Fix(Decimal.Parse(RS("tb4_J401707")) * 10000) / 10000).ToString("0.0000")     'Y7
                     mOUT = mOUT & "," & RS("tb4_J401807")     'Y8
                     mOUT = mOUT & "," & RS("tb4_J401907")     'Y9
-                    mOUT = mOUT & "," & If(IsDBNull(RS("tb4_J401008")), "", If(RS("tb4_J401008") <> "", """" & RS("tb4_J401008") & """", ""))     'Z1
+                    mOUT = mOUT & "," & If(IsDBNull(RS("tb4_J401008")), "", If(RS("tb4_J401008") <> "", """" & Replace(RS("tb4_J401008"), """", """""") & """", ""))     'Z1
                     mOUT = mOUT & "," & RS("tb4_J401108")     'Z2
                     mOUT = mOUT & "," & RS("tb4_J401208")     'Z3
                     mOUT = mOUT & "," & RS("tb4_J401308")     'Z4
@@ -1251,7 +1251,7 @@ Partial Public Class FPDCLASSjcsv
                     mOUT = mOUT & "," & (Fix(Decimal.Parse(RS("tb4_J401708")) * 10000) / 10000).ToString("0.0000")     'Z7
                     mOUT = mOUT & "," & RS("tb4_J401808")     'Z8
                     mOUT = mOUT & "," & RS("tb4_J401908")     'Z9
-                    mOUT = mOUT & "," & If(IsDBNull(RS("tb4_J401009")), "", If(RS("tb4_J401009") <> "", """" & RS("tb4_J401009") & """", ""))     'AA1
+                    mOUT = mOUT & "," & If(IsDBNull(RS("tb4_J401009")), "", If(RS("tb4_J401009") <> "", """" & Replace(RS("tb4_J401009"), """", """""") & """", ""))     'AA1
                     mOUT = mOUT & "," & RS("tb4_J401109")     'AA2
                     mOUT = mOUT & "," & RS("tb4_J401209")     'AA3
                     mOUT = mOUT & "," & RS("tb4_J401309")     'AA4
