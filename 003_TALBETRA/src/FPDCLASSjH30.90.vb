@@ -107,10 +107,10 @@ Partial Public Class FPDCLASSjH30
 
                             If (1 <= Val(JISYFDW2(2, indexb)) And Val(JISYFDW2(2, indexb)) <= 299) Then
                                 swEffDat = swEffDat & CStr(If(inpDIV = 13, Val(Fields13(0)), If(inpDIV = 14, Val(Fields13(1)), If(inpDIV = 15, Val(Fields13(2)), 0)))) 'inpFLG
-                            End If
-
-                            If (300 <= Val(JISYFDW2(2, indexb)) And Val(JISYFDW2(2, indexb)) <= 887) Then
+                            ElseIf (300 <= Val(JISYFDW2(2, indexb)) And Val(JISYFDW2(2, indexb)) <= 887) Then
                                 swEffDat = swEffDat & CStr(If(inpDIV = 7, Val(Fields13(0)), If(inpDIV = 8, Val(Fields13(1)), If(inpDIV = 9, Val(Fields13(2)), 0)))) 'inpFLG
+                            Else
+                                swEffDat = swEffDat & "0"
                             End If
 
                             swEffDat = swEffDat & ",SEL = " & "0" 'SEL
@@ -181,10 +181,10 @@ Partial Public Class FPDCLASSjH30
 
                                 If (1 <= Val(JISYFDW2(2, indexb)) And Val(JISYFDW2(2, indexb)) <= 299) Then
                                     swEffDat = swEffDat & CStr(If(inpDIV = 13, Val(Fields13(0)), If(inpDIV = 14, Val(Fields13(1)), If(inpDIV = 15, Val(Fields13(2)), 0)))) 'inpFLG
-                                End If
-
-                                If (300 <= Val(JISYFDW2(2, indexb)) And Val(JISYFDW2(2, indexb)) <= 887) Then
+                                ElseIf (300 <= Val(JISYFDW2(2, indexb)) And Val(JISYFDW2(2, indexb)) <= 887) Then
                                     swEffDat = swEffDat & CStr(If(inpDIV = 7, Val(Fields13(0)), If(inpDIV = 8, Val(Fields13(1)), If(inpDIV = 9, Val(Fields13(2)), 0)))) 'inpFLG
+                                Else
+                                    swEffDat = swEffDat & "0"
                                 End If
 
                                 swEffDat = swEffDat & "," & "0" 'SEL
