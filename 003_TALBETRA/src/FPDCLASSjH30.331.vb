@@ -216,7 +216,7 @@ Partial Public Class FPDCLASSjH30
 
             If sw IsNot Nothing Then sw.Dispose()
 
-            If OUTCNT = -1 And IO.File.Exists(gPATH) Then IO.File.Delete(gPATH) Else JISCNT += OUTCNT
+            If OUTCNT = -1 And IO.File.Exists(gPATH) Then IO.File.Delete(gPATH) Else JISCNT += OUTCNT + 1
 
             If dA IsNot Nothing Then dA.Dispose()
 

@@ -283,7 +283,7 @@ Partial Public Class FPDCLASSjH30
             If OUTCNT = -1 And IO.File.Exists(gPATH) Then
                 IO.File.Delete(gPATH)
             Else
-                JISCNT = JISCNT + OUTCNT
+                JISCNT = JISCNT + OUTCNT + 1
             End If
 
             If Not dataReader Is Nothing Then

@@ -313,11 +313,12 @@ If(JISYFDW(3, i) = "08", ckyu3A, ""))))))))   '給付費
         Finally
             If srBody1 IsNot Nothing Then srBody1.Dispose()
             ' OUTCNT = -1 means no rows were collected, so the empty file just created is deleted.
-            ' Any other value is added to JISCNT, and this also happens after an exception.
+            ' Otherwise the row count, OUTCNT + 1, is added to JISCNT, and this also happens after
+            ' an exception.
             If OUTCNT = -1 And IO.File.Exists(gPATH) Then
                 IO.File.Delete(gPATH)
             Else
-                JISCNT += OUTCNT
+                JISCNT += OUTCNT + 1
             End If
             If r IsNot Nothing Then r.Dispose()
         End Try
