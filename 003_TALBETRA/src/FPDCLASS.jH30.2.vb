@@ -24,9 +24,8 @@ Partial Public Class FPDCLASSjH30
         ' The year is quoted with its single quotes doubled. The prefecture goes through Val, so
         ' "13" becomes 13 and non-numeric text becomes 0, which matches no rows.
         strSelect += "  where tb1.NENDO='" & Replace(pﾈﾝﾄﾞ, "'", "''") & "' " & "  and   tb1.TCD=" & Val(pﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ)
-        ' Line order in the file follows this sort. Rows that tie on year and prefecture come in
-        ' whatever order the database returns them.
-        strSelect += " ORDER BY NENDO ASC , TCD ASC "
+        ' Line order in the file follows this sort: by insurer within the year and prefecture.
+        strSelect += " ORDER BY NENDO ASC , TCD ASC , HCD ASC "
 
         ' This False is always overwritten by True at the exit label.
         JB59FD02Ret = False
@@ -256,7 +255,7 @@ EXIT_JB5AFD01Ret:
         strSelect += ",tb1.JB0914 As tb1_JB0914"
         strSelect += " from JB05102 As tb1 "
         strSelect += "  where tb1.NENDO='" & Replace(pﾈﾝﾄﾞ, "'", "''") & "' " & "  and   tb1.TCD=" & Val(pﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ)
-        strSelect += " ORDER BY NENDO ASC , TCD ASC "
+        strSelect += " ORDER BY NENDO ASC , TCD ASC , HCD ASC "
 
         JB5AFD02Ret = False
 
@@ -556,7 +555,7 @@ EXIT_JB5BFD01Ret:
         strSelect += ",tb1.JB0914 As tb1_JB0914"
         strSelect += " from JB05112 As tb1 "
         strSelect += "  where tb1.NENDO='" & Replace(pﾈﾝﾄﾞ, "'", "''") & "' " & "  and   tb1.TCD=" & Val(pﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ)
-        strSelect += " ORDER BY NENDO ASC , TCD ASC "
+        strSelect += " ORDER BY NENDO ASC , TCD ASC , HCD ASC "
 
         JB5BFD02Ret = False
 

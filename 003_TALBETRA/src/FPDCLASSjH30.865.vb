@@ -345,7 +345,7 @@ Partial Public Class FPDCLASSjH30
         cSQL2 = cSQL2 & " from JB04002 As tb1 "
         ' A row matches when any one of DIV01 to DIV03 equals gDIV.
         cSQL2 = cSQL2 & "  where tb1.NENDO='" & Replace(pﾈﾝﾄﾞ, "'", "''") & "'  " & " and  " & " tb1.TCD=" & Val(pﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & "  " & " and  " & " (tb1.DIV01=" & gDIV & " Or tb1.DIV02=" & gDIV & " Or tb1.DIV03=" & gDIV & ")"
-        cSQL2 = cSQL2 & " ORDER BY NENDO ASC , TCD ASC "
+        cSQL2 = cSQL2 & " ORDER BY NENDO ASC , TCD ASC , HCD" & gNO.ToString("00") & " ASC "
 
         JB40FD02 = False
 

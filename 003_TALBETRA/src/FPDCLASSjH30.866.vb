@@ -40,7 +40,7 @@ Partial Public Class FPDCLASSjH30
         SQLSTR = SQLSTR & "  where tb1.NENDO='" & Replace(pﾈﾝﾄﾞ, "'", "''") & "' " &
                   "  and   tb1.TCD=" & Val(pﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " &
                   "  and   (tb1.DIV01=" & gDIV & " Or tb1.DIV02=" & gDIV & " Or tb1.DIV03=" & gDIV & ")"
-        SQLSTR = SQLSTR & " ORDER BY NENDO ASC , TCD ASC "
+        SQLSTR = SQLSTR & " ORDER BY NENDO ASC , TCD ASC , HCD" & gNO.ToString("00") & " ASC "
 
         wTRED = False
         ' The writer is opened before the Try, so a failure to open the path gets no function-name
@@ -229,7 +229,7 @@ Partial Public Class FPDCLASSjH30
         SQLSTR = SQLSTR & "  where tb1.NENDO='" & Replace(pﾈﾝﾄﾞ, "'", "''") & "' " &
                   "  and   tb1.TCD=" & Val(pﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " &
                   "  and   (tb1.DIV01=" & gDIV & " Or tb1.DIV02=" & gDIV & " Or tb1.DIV03=" & gDIV & ")"
-        SQLSTR = SQLSTR & " ORDER BY NENDO ASC , TCD ASC "
+        SQLSTR = SQLSTR & " ORDER BY NENDO ASC , TCD ASC , HCD" & gNO.ToString("00") & " ASC "
 
         wTRED = False
         Dim sw As StreamWriter = New StreamWriter(pPATH, True, Encoding.GetEncoding(932))
@@ -398,7 +398,7 @@ Partial Public Class FPDCLASSjH30
         SQLSTR = SQLSTR & "  where tb1.NENDO='" & Replace(pﾈﾝﾄﾞ, "'", "''") & "' " &
                   "  and   tb1.TCD=" & Val(pﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " &
                   "  and   (tb1.DIV01=" & gDIV & " Or tb1.DIV02=" & gDIV & " Or tb1.DIV03=" & gDIV & ")"
-        SQLSTR = SQLSTR & " ORDER BY NENDO ASC , TCD ASC "
+        SQLSTR = SQLSTR & " ORDER BY NENDO ASC , TCD ASC , HCD" & gNO.ToString("00") & " ASC "
 
         wTRED = False
         Dim sw As StreamWriter = New StreamWriter(pPATH, True, Encoding.GetEncoding(932))

@@ -366,7 +366,7 @@ Partial Public Class FPDCLASSjH30
         'WHERE句(結合条件)の設定
         WS_SQL &= "  where tb1.NENDO='" & Replace(pﾈﾝﾄﾞ, "'", "''") & "'   and   tb1.TCD=" & Val(pﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ)
         'ORDER BY
-        WS_SQL &= " ORDER BY NENDO ASC , TCD ASC "
+        WS_SQL &= " ORDER BY NENDO ASC , TCD ASC , HCD ASC "
 
         JB55FD02 = False
 
@@ -569,7 +569,7 @@ Partial Public Class FPDCLASSjH30
         'WHERE句(結合条件)の設定
         WS_SQL &= "  where tb1.NENDO='" & Replace(pﾈﾝﾄﾞ, "'", "''") & "'   and   tb1.TCD=" & Val(pﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ)
         'ORDER BY
-        WS_SQL &= " ORDER BY NENDO ASC , TCD ASC "
+        WS_SQL &= " ORDER BY NENDO ASC , TCD ASC , HCD ASC "
 
         JB56FD02 = False
 

@@ -310,7 +310,7 @@ Partial Public Class FPDCLASSjH30
         wSQLSTR = wSQLSTR & ",tb1.JB0914 As tb1_JB0914"
         wSQLSTR = wSQLSTR & " from JB05072 As tb1 "
         wSQLSTR = wSQLSTR & "  where tb1.NENDO='" & Replace(pﾈﾝﾄﾞ, "'", "''") & "'   and   tb1.TCD=" & Val(pﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ)
-        wSQLSTR = wSQLSTR & " ORDER BY NENDO ASC , TCD ASC "
+        wSQLSTR = wSQLSTR & " ORDER BY NENDO ASC , TCD ASC , HCD ASC "
 
 #End Region
 
@@ -544,7 +544,7 @@ Partial Public Class FPDCLASSjH30
         wSQLSTR = wSQLSTR & ",tb1.JB0914 As tb1_JB0914"
         wSQLSTR = wSQLSTR & " from JB05082 As tb1 "
         wSQLSTR = wSQLSTR & "  where tb1.NENDO='" & Replace(pﾈﾝﾄﾞ, "'", "''") & "'   and   tb1.TCD=" & Val(pﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ)
-        wSQLSTR = wSQLSTR & " ORDER BY NENDO ASC , TCD ASC "
+        wSQLSTR = wSQLSTR & " ORDER BY NENDO ASC , TCD ASC , HCD ASC "
 
 #End Region
 

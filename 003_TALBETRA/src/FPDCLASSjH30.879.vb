@@ -136,7 +136,7 @@ Partial Public Class FPDCLASSjH30
         SQL = SQL & ",tb1.JB0914 As tb1_JB0914"
         SQL = SQL & " from JB05122 As tb1 "
         SQL = SQL & "  where tb1.NENDO='" & Replace(pﾈﾝﾄﾞ, "'", "''") & "'   and   tb1.TCD=" & Val(pﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ)
-        SQL = SQL & " ORDER BY NENDO ASC , TCD ASC "
+        SQL = SQL & " ORDER BY NENDO ASC , TCD ASC , HCD ASC "
 
         JB5CFD02 = False
         Dim enc As Encoding = Encoding.GetEncoding(932)
