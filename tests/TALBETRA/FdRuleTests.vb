@@ -101,6 +101,25 @@ Public Class FdRuleTests
         Assert.StartsWith("""令和04年度"",103,""山口テスト村"",5,6,0,0,,0,", lines(1))
     End Sub
 
+    ''' <summary>様式1の CSV（JY01CV）：保険者名の中の " は "" として書き、後の項目はずれない（TCD 78）</summary>
+    <Fact>
+    Public Sub 様式1のCSVは名前の中の引用符を重ねて書く()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ja-JP")
+        TestDb.Exec("DELETE FROM 保険者マスタ WHERE TCD = 78 AND HCD = 103")
+        TestDb.Exec("DELETE FROM JISY01 WHERE TCD = 78 AND HCD = 103")
+        TestDb.Exec("INSERT INTO 保険者マスタ (TCD, HCD, HNM, TNM, DIV) VALUES (78, 103, ?, ?, 1)", "テスト""村""", "テスト県")
+        TestDb.Exec("INSERT INTO JISY01 (NENDO, TCD, HCD, DIV, J0021, J0031) VALUES ('2022/01/01', 78, 103, 0, 5, 6)")
+        Dim f As String = Path.GetTempFileName()
+        Dim csv As New FPDCLASSjcsv
+        csv.DBJ.Connect("kokuho", "kokuho", "kokuho", -1)
+        Try
+            csv.JY01CV(0, f, "2022/01/01", "78", "103")
+        Finally
+            csv.DBJ.Disconnect()
+        End Try
+        Assert.StartsWith("""令和04年度"",103,""テスト""""村"""""",5,6,", File.ReadAllLines(f, SJIS)(1))
+    End Sub
+
     ''' <summary>65 の市 665 を 保険者マスタ・報告マスタ（J_FPD = 1）に置き、tables の行を消す</summary>
     Private Shared Sub 県65の保険者(ByVal ParamArray tables() As String)
         For Each t As String In tables.Concat({"保険者マスタ", "報告マスタ"})
@@ -246,6 +265,32 @@ Public Class FdRuleTests
         Finally
             fd.Close()
         End Try
+    End Sub
+
+    ''' <summary>様式7の1の読込（DJIY07011F12）：保険者マスタで選ばれた 887 より上の保険者（901）の行も、入力フラグを 0 として保存する（TCD 76）</summary>
+    <Fact>
+    Public Sub 保険者番号が887より上の行も入力フラグを0で保存する()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ja-JP")
+        TestDb.Exec("DELETE FROM 保険者マスタ WHERE TCD = 76 AND HCD = 901")
+        TestDb.Exec("DELETE FROM JISY08F121 WHERE TCD = 76 AND HCD = 901")
+        TestDb.Exec("INSERT INTO 保険者マスタ (TCD, HCD, HNM, TNM, DIV, SEL) VALUES (76, 901, ?, ?, 1, 1)", "テスト組合", "テスト県")
+        Dim w(200, 3) As String
+        For j As Integer = 0 To 3
+            For k As Integer = 8 To 200
+                w(k, j) = "0"
+            Next
+            w(0, j) = "22" : w(1, j) = "76" : w(2, j) = "901" : w(3, j) = {"04", "05", "06", "13"}(j) : w(7, j) = "Y07011F"
+        Next
+        Dim fd As New FPDCLASSjH30
+        fd.Open("kokuho")
+        Try
+            fd.WORK_SET()
+            fd.JISYFDW2 = w
+            Assert.True(fd.DJIY07011F12("2022/01/01", "2022/01/01", "76"))
+        Finally
+            fd.Close()
+        End Try
+        Assert.Equal(15L, CLng(TestDb.Value("SELECT COUNT(*) FROM JISY08F121 WHERE TCD = 76 AND HCD = 901 AND 入力フラグ = 0")))
     End Sub
 
     ''' <summary>検査値の読込（DJIY06011Z01）：途中の行が短くて読めなければ False を返し、表はその読込の前の行数に戻る</summary>
