@@ -134,11 +134,11 @@ Public Class ClsCommon
     ''' </summary>
     Public Function Round(ByVal value As Decimal, ByVal digits As Integer, Optional ByVal mode As Integer = 0) As Decimal
         Select Case mode
-            Case 1
+            Case Roundkbn.四捨五入
                 Return Math.Round(value, digits, MidpointRounding.AwayFromZero)
-            Case 2, RoundDown
+            Case Roundkbn.五捨六入, RoundDown
                 Dim scale As Decimal = CDec(10 ^ digits)
-                Dim add As Decimal = If(mode = 2, 0.4D, 0D)
+                Dim add As Decimal = If(mode = Roundkbn.五捨六入, 0.4D, 0D)
                 Return Math.Truncate(value * scale + Math.Sign(value) * add) / scale
             Case Else
                 Return Math.Round(value, digits, MidpointRounding.ToEven)

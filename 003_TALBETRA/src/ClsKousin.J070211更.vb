@@ -118,9 +118,9 @@ Partial Public Class ClsKousin
                 Dim 被保険者数件数2 As Decimal = J1501 - J1504
                 Dim 給付対象者数2 As Decimal = J1502 + J1506
                 Dim 被保険者数件数4 As Decimal = J1511 - J1514
-                Dim 給付対象者数4 As Decimal = cm.Round(被保険者数件数4 * 8 / 10, 0, 1) + J1516
+                Dim 給付対象者数4 As Decimal = cm.Round(被保険者数件数4 * 8 / 10, 0, ClsCommon.Roundkbn.四捨五入) + J1516
                 Dim 被保険者数件数6 As Decimal = J1551 - J1554
-                Dim 給付対象者数6 As Decimal = cm.Round(被保険者数件数6 * 8 / 10, 0, 1) + J1556
+                Dim 給付対象者数6 As Decimal = cm.Round(被保険者数件数6 * 8 / 10, 0, ClsCommon.Roundkbn.四捨五入) + J1556
                 Dim 件数計1 As Decimal = 被保険者数件数2 + f("J1508") + 被保険者数件数4 + f("J2508") + 被保険者数件数6
                 Dim 日数計1 As Decimal = 給付対象者数2 + f("J1509") + 給付対象者数4 + f("J2509") + 給付対象者数6
                 Dim 被保険者数件数7 As Decimal = J1571 - J1574
@@ -129,13 +129,13 @@ Partial Public Class ClsKousin
                 Dim 件数計2 As Decimal = 被保険者数件数7 + f("J3508") + 被保険者数件数10 + f("J4508") + 被保険者数件数12
                 Dim 日数計2 As Decimal = J1572 + f("J3509") + J1592 + f("J4509") + J1712
                 Dim 被保険者数件数13 As Decimal = J1531 - J1534
-                Dim 給付対象者数13 As Decimal = cm.Round(被保険者数件数13 * 8 / 10, 0, 1) + cm.Round(被保険者数件数13 * 率, 0, 1)
+                Dim 給付対象者数13 As Decimal = cm.Round(被保険者数件数13 * 8 / 10, 0, ClsCommon.Roundkbn.四捨五入) + cm.Round(被保険者数件数13 * 率, 0, ClsCommon.Roundkbn.四捨五入)
                 Dim 被保険者数件数14 As Decimal = J1541 - J1544
                 Dim 給付対象者数14 As Decimal = J1542 + J1546
                 Dim 件数計3 As Decimal = 被保険者数件数13 + 被保険者数件数14
                 Dim 日数計3 As Decimal = 給付対象者数13 + 給付対象者数14
                 Dim 被保険者数件数16 As Decimal = J1611 - J1614
-                Dim 給付対象者数16 As Decimal = cm.Round(被保険者数件数16 * (0.8D + 率), 0, 1)
+                Dim 給付対象者数16 As Decimal = cm.Round(被保険者数件数16 * (0.8D + 率), 0, ClsCommon.Roundkbn.四捨五入)
                 Dim 被保険者数件数17 As Decimal = J1621 - J1624
                 Dim 給付対象者数17 As Decimal = J1622 + J1626
                 Dim 件数計4 As Decimal = 被保険者数件数16 + 被保険者数件数17
