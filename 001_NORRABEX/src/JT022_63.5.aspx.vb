@@ -1516,8 +1516,7 @@ Partial Public Class JT022画63
     ''' only when Decimal.Parse, with its default style and the current culture, can read it.
     ''' </summary>
     Private Shared Function IsNumeric(ByVal value As String) As Boolean
-        Dim parsed As Decimal
-        Return Decimal.TryParse(value, parsed)
+        Return Decimal.TryParse(value, Nothing)
     End Function
 
 End Class

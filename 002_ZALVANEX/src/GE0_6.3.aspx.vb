@@ -283,9 +283,7 @@ Partial Public Class GE0画6
             Trans = True
             odbcDB.BeginTransaction()
             Dim prm As Object() = Nothing
-            Dim sql As String
-            sql = Sql_Update_Set_01(prm)
-            If odbcDB.ExecuteParam(sql, prm).Rows.Count = 0 Then
+            If odbcDB.ExecuteParam(Sql_Update_Set_01(prm), prm).Rows.Count = 0 Then
                 Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
             End If
             odbcDB.CommitTransaction()

@@ -222,7 +222,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = DateTime.Today.ToString("yyMMdd")                                 '作成年月日
                     ' Val yields 0 for text with no leading number, so an empty lookup result is
                     ' written as "0". The field is one character unless the value has more digits.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & CType(jisydr01("tb1_HCD"), Object) & " and TCD=" & CType(jisydr01("tb1_TCD"), Object))).ToString("0")                    '作成機関コード（保険者番号）
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & jisydr01("tb1_HCD") & " and TCD=" & jisydr01("tb1_TCD"))).ToString("0")                    '作成機関コード（保険者番号）
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)                       'ブランク（条例適用区分を含む）
                     ' Column layout: the text 合計 field of block k (0 = totals, 1 to 6 = 東 to 統計)
                     ' is 47 + k, and its nine numeric fields start at 77 + 9k, so block 6 uses 53

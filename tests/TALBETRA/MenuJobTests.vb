@@ -67,7 +67,6 @@ Public Class JMenuJobTests
         Assert.Equal("×", w.Value("正誤001"))
         w.Post("詳細001")
         Assert.Contains("JPRINT.aspx?P=ERR2", w.Html)
-        Dim pr As New WebForm
         w.Get("/TALBETRA/JPRINT.aspx?P=ERR2")
         w.Post(Nothing)
         Assert.StartsWith("%PDF", w.Html)
