@@ -238,9 +238,9 @@ Public Class GanClass
                                     "Select Count(*) As 件母, Sum(Case When jo.完了F = 1 Then 1 Else 0 End) As 件子" &
                                     " From 報告マスタ As ho Left Join 状況F As jo On jo.TCD = ho.TCD And jo.HCD = ho.HCD And jo.TUKI = ? And jo.DIV = 'G'" &
                                     " Where ho.TCD = ? And ho.HCD Between 1 And 887 And ho.G_ADD = 1", Tuki(gTUKI), gTCD)
-                                Dim boss As Integer = CInt(dt.Rows(0)("件母"))
-                                Dim ko As Integer = If(IsDBNull(dt.Rows(0)("件子")), 0, CInt(dt.Rows(0)("件子")))
-                                KenUpdate(db, gTCD, Tuki(gTUKI), "保険者F = ?", If(boss > 0 AndAlso ko = boss, 1, 0))
+                                Dim taisyo As Integer = CInt(dt.Rows(0)("件母"))
+                                Dim kanryo As Integer = If(IsDBNull(dt.Rows(0)("件子")), 0, CInt(dt.Rows(0)("件子")))
+                                KenUpdate(db, gTCD, Tuki(gTUKI), "保険者F = ?", If(taisyo > 0 AndAlso kanryo = taisyo, 1, 0))
                             End Sub)
     End Function
 

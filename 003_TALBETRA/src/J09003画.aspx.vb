@@ -225,8 +225,8 @@ Public Class J09003画
         If pm.gLock <> 1 Then
             If 戻るボタン.OnClientClick = "" Then
                 '登録済
-                Dim au As New ClsJan
-                au.JS画(pm.gﾈﾝﾄﾞ, pm.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, pm.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 入力完了, 0, 下限, 上限)
+                Dim cJan As New ClsJan
+                cJan.JS画(pm.gﾈﾝﾄﾞ, pm.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, pm.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 入力完了, 0, 下限, 上限)
                 cm.Log_Put(pm.guserid, pm.gﾈﾝﾄﾞ, pm.gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　" & 様式, "")
             Else
                 'キャンセル：実績有無表の FLG が 0（行なしを含む）なら登録されていない行を消す

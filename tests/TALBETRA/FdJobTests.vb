@@ -37,7 +37,7 @@ Public Class FdJobTests
     <Fact>
     Public Sub CSV出力_様式5を落とす()
         Dim w As WebForm = Open("JMENU1", 101)
-        w.Post(Nothing, V("処理_G", "処理5", "__EVENTTARGET", "処理5"))
+        w.Post(Nothing, Values("処理_G", "処理5", "__EVENTTARGET", "処理5"))
         w.Post("様0500")
         Assert.Equal("出力処理", w.Value("処理"))
         w.Post("Button3")
@@ -50,8 +50,8 @@ Public Class FdJobTests
 
         TestDb.Exec("UPDATE 保険者マスタ SET SEL = 1 WHERE TCD = 35")
         w = Open("JMENU1", 101)
-        w.Post(Nothing, V("処理_G", "処理5", "__EVENTTARGET", "処理5"))
-        w.Post(Nothing, V("複保", "on", "__EVENTTARGET", "複保"))
+        w.Post(Nothing, Values("処理_G", "処理5", "__EVENTTARGET", "処理5"))
+        w.Post(Nothing, Values("複保", "on", "__EVENTTARGET", "複保"))
         w.Post("様0500")
         w.Post("Button3")
         lines = File.ReadAllLines(w.Value("DWPATH"), SJIS)
@@ -64,7 +64,7 @@ Public Class FdJobTests
     Public Sub FD出力_書庫の中に保存した値()
         Dim w As WebForm = Open("JMENU1", 101)
         w.Post("データ入出力")
-        w.Post("事業月報保険者", V("出力先_G", "出力先2"))
+        w.Post("事業月報保険者", Values("出力先_G", "出力先2"))
         w.Post("Button2")
         Assert.Equal("ダウンロード", w.Value("処理"))
         Assert.Equal("dj351012022.lzh", w.Value("DWNAME"))
@@ -92,7 +92,7 @@ Public Class FdJobTests
 
         Dim w As WebForm = Open("JMENU1", 377)
         w.Post("データ入出力")
-        w.Post(Nothing, V("入出_G", "入出2", "__EVENTTARGET", "入出2"))
+        w.Post(Nothing, Values("入出_G", "入出2", "__EVENTTARGET", "入出2"))
         w.PostFile("事業月報保険者", "FileUp市", "dj353772022.lzh", File.ReadAllBytes(Path.Combine(dir, "up.lzh")))
         Assert.Equal("読込選択", w.Value("YES処理"))
         w.Post("Button4")
@@ -111,7 +111,7 @@ Public Class FdJobTests
     Public Sub FD往復_ネットワーク報告を読み戻す()
         Dim w As WebForm = Open("JMENU1", 101)
         w.Post("データ入出力")
-        w.Post("事業月報保険者", V("出力先_G", "出力先1"))
+        w.Post("事業月報保険者", Values("出力先_G", "出力先1"))
         w.Post("Button2")
         w.Post("Button3")
         Assert.Contains("ネットワーク報告が完了しました", w.Html)
@@ -136,7 +136,7 @@ Public Class FdJobTests
         Assert.Equal("出力選択", w.Value("YES処理"))
         w.Post("Button4")
         Assert.Equal("101", w.Value("HCD101"))
-        w.Post("実行ボタン", V("J_FPD101", "on"))
+        w.Post("実行ボタン", Values("J_FPD101", "on"))
         Assert.Equal(1, CInt(TestDb.Value("SELECT J_FPD FROM 報告マスタ WHERE TCD = 35 AND HCD = 101")))
         For i As Integer = 1 To 400
             If w.Value("処理") <> "出力処理" Then Exit For
@@ -156,7 +156,7 @@ Public Class FdJobTests
     Private Shared Function Open(ByVal menu As String, ByVal hcd As Integer) As WebForm
         Dim w As New WebForm
         w.Get("/KLKYO/login.aspx")
-        w.Post("LOGIN", V("USERID", "user35", "TCD", "35", "HCD", hcd.ToString, "NENGETSU", "2022/04/01", "NENDO", 年度, "DBNO", "1"))
+        w.Post("LOGIN", Values("USERID", "user35", "TCD", "35", "HCD", hcd.ToString, "NENGETSU", "2022/04/01", "NENDO", 年度, "DBNO", "1"))
         w.Get("/TALBETRA/" & menu & ".aspx")
         Assert.EndsWith("/TALBETRA/" & menu & ".aspx", w.Url.AbsolutePath)
         Return w
@@ -186,7 +186,7 @@ Public Class FdJobTests
         Assert.Contains("/TALBETRA/%E5%AE%9F%E8%A1%8C%E4%B8%AD.aspx", w.Url.AbsoluteUri)
         For i As Integer = 1 To 90
             If Not w.Html.Contains("id=""Timer1""") Then Exit For
-            w.Post(Nothing, V("__EVENTTARGET", "Timer1"))
+            w.Post(Nothing, Values("__EVENTTARGET", "Timer1"))
             Thread.Sleep(1000)
         Next
         Assert.EndsWith("/TALBETRA/JFDMENU1.aspx", w.Url.AbsolutePath)
@@ -230,7 +230,7 @@ Public Class FdJobTests
         End Get
     End Property
 
-    Private Shared Function V(ByVal ParamArray kv() As String) As Dictionary(Of String, String)
+    Private Shared Function Values(ByVal ParamArray kv() As String) As Dictionary(Of String, String)
         Dim d As New Dictionary(Of String, String)
         For i As Integer = 0 To kv.Length - 1 Step 2
             d(kv(i)) = kv(i + 1)
