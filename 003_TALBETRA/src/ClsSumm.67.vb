@@ -85,21 +85,21 @@ Partial Public Class ClsSumm
                     ' matches the div = 01 filter in the delete.
                     insertSql += "," & wkDiv  'DIV
                     insertSql += ",'" & schkey & "'" 'CHKKEY
-                    insertSql += "," & JB401Val(dtlRdr("tb1_J0061")) 'JB0012
+                    insertSql += "," & ZeroIfDBNull(dtlRdr("tb1_J0061")) 'JB0012
 
                     ' JB0013 comes from the JISY10 row with DIV 0 for the same year, prefecture
                     ' and body.
                     insertSql += "," & Refer2("JISY10", "J0082", "NENDO = '" & dtlRdr("tb1_NENDO") & "'" & " And " & "TCD" & " = " & dtlRdr("tb1_TCD") & " And " & "HCD" & " = " & dtlRdr("tb1_HCD") & " And " & "DIV" & " = " & "00", "") 'JB0013
-                    insertSql += "," & JB401Val(dtlRdr("tb1_J0062")) 'JB0015
+                    insertSql += "," & ZeroIfDBNull(dtlRdr("tb1_J0062")) 'JB0015
                     ' JB0016 and JB0017 come from the JISY07001C row for the same year, prefecture
                     ' and body.
                     insertSql += "," & Refer2("JISY07001C", "J5222", "NENDO = '" & dtlRdr("tb1_NENDO") & "'" & " And " & "TCD" & " = " & dtlRdr("tb1_TCD") & " And " & "HCD" & " = " & dtlRdr("tb1_HCD"), "") 'JB0016
                     insertSql += "," & Refer2("JISY07001C", "J5223", "NENDO = '" & dtlRdr("tb1_NENDO") & "'" & " And " & "TCD" & " = " & dtlRdr("tb1_TCD") & " And " & "HCD" & " = " & dtlRdr("tb1_HCD"), "") 'JB0017
                     '差引可能計算額は無し
-                    insertSql += "," & JB401Val(dtlRdr("tb1_J0065")) 'JB0018
-                    insertSql += "," & JB401Val(dtlRdr("tb1_J0064")) 'JB0019
-                    insertSql += "," & JB401Val(dtlRdr("tb1_J0063")) 'JB0020
-                    insertSql += "," & JB401Val(dtlRdr("tb1_J0066")) 'JB0021
+                    insertSql += "," & ZeroIfDBNull(dtlRdr("tb1_J0065")) 'JB0018
+                    insertSql += "," & ZeroIfDBNull(dtlRdr("tb1_J0064")) 'JB0019
+                    insertSql += "," & ZeroIfDBNull(dtlRdr("tb1_J0063")) 'JB0020
+                    insertSql += "," & ZeroIfDBNull(dtlRdr("tb1_J0066")) 'JB0021
                     insertSql += ");"
 
                     db.ExecuteSql(insertSql)
@@ -121,7 +121,7 @@ Partial Public Class ClsSumm
     End Function
 
     ' Returns the value as written in SQL, or 0 when it is DBNull.
-    Private Function JB401Val(ByVal v As Object) As String
+    Private Function ZeroIfDBNull(ByVal v As Object) As String
         If IsDBNull(v) Then Return "0"
         Return CStr(v)
     End Function
@@ -180,10 +180,10 @@ Partial Public Class ClsSumm
                     insertSql += "," & dtlRdr("tb1_HCD") 'HCD
                     insertSql += "," & wkDiv  'DIV
                     insertSql += ",'" & schkey & "'" 'CHKKEY
-                    insertSql += "," & JB401Val(dtlRdr("tb1_J0081")) 'JB0012
-                    insertSql += "," & JB401Val(dtlRdr("tb1_J0082")) 'JB0013
-                    insertSql += "," & JB401Val(dtlRdr("tb1_J0083")) 'JB0014
-                    insertSql += "," & JB401Val(dtlRdr("tb1_J0084")) 'JB0015
+                    insertSql += "," & ZeroIfDBNull(dtlRdr("tb1_J0081")) 'JB0012
+                    insertSql += "," & ZeroIfDBNull(dtlRdr("tb1_J0082")) 'JB0013
+                    insertSql += "," & ZeroIfDBNull(dtlRdr("tb1_J0083")) 'JB0014
+                    insertSql += "," & ZeroIfDBNull(dtlRdr("tb1_J0084")) 'JB0015
                     insertSql += ");"
 
                     db.ExecuteSql(insertSql)
@@ -252,10 +252,10 @@ Partial Public Class ClsSumm
                     insertSql += "," & dtlRdr("tb1_HCD") 'HCD
                     insertSql += "," & wkDiv  'DIV
                     insertSql += ",'" & schkey & "'" 'CHKKEY
-                    insertSql += "," & JB401Val(dtlRdr("tb1_J0081")) 'JB0012
-                    insertSql += "," & JB401Val(dtlRdr("tb1_J0082")) 'JB0013
-                    insertSql += "," & JB401Val(dtlRdr("tb1_J0083")) 'JB0014
-                    insertSql += "," & JB401Val(dtlRdr("tb1_J0084")) 'JB0015
+                    insertSql += "," & ZeroIfDBNull(dtlRdr("tb1_J0081")) 'JB0012
+                    insertSql += "," & ZeroIfDBNull(dtlRdr("tb1_J0082")) 'JB0013
+                    insertSql += "," & ZeroIfDBNull(dtlRdr("tb1_J0083")) 'JB0014
+                    insertSql += "," & ZeroIfDBNull(dtlRdr("tb1_J0084")) 'JB0015
                     insertSql += ");"
 
                     db.ExecuteSql(insertSql)
@@ -322,10 +322,10 @@ Partial Public Class ClsSumm
                     insertSql += "," & dtlRdr("tb1_HCD") 'HCD
                     insertSql += "," & wkDiv  'DIV
                     insertSql += ",'" & schkey & "'" 'CHKKEY
-                    insertSql += "," & JB401Val(dtlRdr("tb1_J0091")) 'JB0012
-                    insertSql += "," & JB401Val(dtlRdr("tb1_J0092")) 'JB0013
-                    insertSql += "," & JB401Val(dtlRdr("tb1_J0093")) 'JB0014
-                    insertSql += "," & JB401Val(dtlRdr("tb1_J0094")) 'JB0015
+                    insertSql += "," & ZeroIfDBNull(dtlRdr("tb1_J0091")) 'JB0012
+                    insertSql += "," & ZeroIfDBNull(dtlRdr("tb1_J0092")) 'JB0013
+                    insertSql += "," & ZeroIfDBNull(dtlRdr("tb1_J0093")) 'JB0014
+                    insertSql += "," & ZeroIfDBNull(dtlRdr("tb1_J0094")) 'JB0015
                     insertSql += ");"
 
                     db.ExecuteSql(insertSql)

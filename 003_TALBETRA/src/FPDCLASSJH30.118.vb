@@ -14,7 +14,7 @@ Partial Public Class FPDCLASSjH30
             End If
             Dim vntCsvData() As String = Nothing
             Dim strPrtCsr As String = ""
-            ' Code page 932 is Shift-JIS. The layout is in bytes; DJIY0701FAL pads the name field so
+            ' Code page 932 is Shift-JIS. The layout is in bytes; PadNameField pads the name field so
             ' that the Substring positions below, which count characters, match it.
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932) 'Shift JIS
             Dim Ifile As New System.IO.StreamReader(gFILE, enc)
@@ -89,7 +89,7 @@ Partial Public Class FPDCLASSjH30
                     ' width, e.g. 16 + 84 = 100. Only fields 0 to 6 have , ' ; and " removed; from
                     ' field 8 on, values are only right-trimmed. TrimEnd drops trailing padding
                     ' but keeps leading spaces or zeros.
-                    strPrtCsr = DJIY0701FAL(strPrtCsr, enc)
+                    strPrtCsr = PadNameField(strPrtCsr, enc)
                     JISYFDW2(0, GLINE + idx) = strPrtCsr.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")                            'レコード種別ｺｰﾄﾞ
                     JISYFDW2(1, GLINE + idx) = strPrtCsr.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")                            '証書種別コード
                     JISYFDW2(2, GLINE + idx) = strPrtCsr.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")                            '市区町村コード
@@ -240,7 +240,7 @@ Partial Public Class FPDCLASSjH30
                     ' fields 17, 26, 35, 44, 53 and 62 are 10 characters wide instead of 13. For
                     ' example, field 18 starts at 214 + 10 = 224 here but at 227 in DJIY0701F03.
                     ' Changing any width shifts every later offset.
-                    strPrtCsr = DJIY0701FAL(strPrtCsr, enc)
+                    strPrtCsr = PadNameField(strPrtCsr, enc)
                     JISYFDW2(0, GLINE + idx) = strPrtCsr.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")                            'レコード種別ｺｰﾄﾞ
                     JISYFDW2(1, GLINE + idx) = strPrtCsr.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")                            '証書種別コード
                     JISYFDW2(2, GLINE + idx) = strPrtCsr.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")                            '市区町村コード
@@ -413,7 +413,7 @@ Partial Public Class FPDCLASSjH30
                     Next N
                     ' Every offset here equals the DJIY0701F03 offset for the same field index;
                     ' this layout simply ends after field 23.
-                    strPrtCsr = DJIY0701FAL(strPrtCsr, enc)
+                    strPrtCsr = PadNameField(strPrtCsr, enc)
                     JISYFDW2(0, GLINE + idx) = strPrtCsr.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")                            'レコード種別ｺｰﾄﾞ
                     JISYFDW2(1, GLINE + idx) = strPrtCsr.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")                            '証書種別コード
                     JISYFDW2(2, GLINE + idx) = strPrtCsr.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")                            '市区町村コード

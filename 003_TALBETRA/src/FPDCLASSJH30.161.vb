@@ -17,7 +17,7 @@ Partial Public Class FPDCLASSjH30
 
             Dim xyz() As String = Nothing
             Dim pd1 As String = ""
-            ' Code page 932 is Shift-JIS. The layout is in bytes; DJIY0701FAL pads the name field so
+            ' Code page 932 is Shift-JIS. The layout is in bytes; PadNameField pads the name field so
             ' that the Substring positions below, which count characters, match it.
             Dim encoding As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
             Dim dr As New StreamReader(gFILE, encoding)
@@ -76,7 +76,7 @@ Partial Public Class FPDCLASSjH30
                     Next
                     ' Fields 0 to 6 lose commas, quotes and semicolons; fields 8 to 23 are only
                     ' trimmed.
-                    pd1 = DJIY0701FAL(pd1, encoding)
+                    pd1 = PadNameField(pd1, encoding)
                     JISYFDW2(0, intcnt9 + intcnt) = pd1.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(1, intcnt9 + intcnt) = pd1.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(2, intcnt9 + intcnt) = pd1.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")

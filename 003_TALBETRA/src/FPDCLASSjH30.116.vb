@@ -298,14 +298,14 @@ Partial Public Class FPDCLASSjH30
                     ' Fields 0 to 6 lose commas, single and double quotes and semicolons. Columns
                     ' 0 to 2 are later concatenated into filter and SQL text in DJIY07016F15,
                     ' where those characters would break the statement.
-                    cbuf = DJIY0701FAL(cbuf, utf8WithoutBOM)
+                    cbuf = PadNameField(cbuf, utf8WithoutBOM)
                     JISYFDW2(0, eNDY + sTARTY) = cbuf.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(1, eNDY + sTARTY) = cbuf.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(2, eNDY + sTARTY) = cbuf.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(3, eNDY + sTARTY) = cbuf.Substring(7, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(4, eNDY + sTARTY) = cbuf.Substring(9, 6).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(5, eNDY + sTARTY) = cbuf.Substring(15, 1).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
-                    ' DJIY0701FAL has padded the name field, so the offsets after it match the
+                    ' PadNameField has padded the name field, so the offsets after it match the
                     ' byte layout.
                     JISYFDW2(6, eNDY + sTARTY) = cbuf.Substring(16, 84).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     ' Offsets 100 to 111 are single characters kept as they are, so each matching

@@ -25,7 +25,7 @@ Partial Public Class FPDCLASSjH30
 
             Dim wl() As String = Nothing
             Dim wd As String = ""
-            ' Code page 932 is Shift-JIS. The layout is in bytes; DJIY0701FAL pads the name field so
+            ' Code page 932 is Shift-JIS. The layout is in bytes; PadNameField pads the name field so
             ' that the Substring positions below, which count characters, match it.
             Dim wenc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
             Dim wsr As New System.IO.StreamReader(gFILE, wenc)
@@ -81,7 +81,7 @@ Partial Public Class FPDCLASSjH30
                 Select Case w02
                     Case "01" '追加
                         wn2 += 1
-                        wd = DJIY0701FAL(wd, wenc)
+                        wd = PadNameField(wd, wenc)
 
                         ' New array elements start as Nothing. This sets every field of the record
                         ' to an empty string, including rows the assignments below never fill.
@@ -272,7 +272,7 @@ Partial Public Class FPDCLASSjH30
                 Select Case w02
                     Case "02", "04", "05"
                         wn2 += 1
-                        wd = DJIY0701FAL(wd, wenc)
+                        wd = PadNameField(wd, wenc)
 
                         For ii = 0 To Me.JISYFDW2.GetLength(0) - 1
                             Me.JISYFDW2(ii, wn2 + wg02) = ""
@@ -380,7 +380,7 @@ Partial Public Class FPDCLASSjH30
     End Function
 
     ' Rebuilds a record so that the 84-byte name field occupies exactly 84 characters.
-    Private Function DJIY0701FAL(ByVal gLINE As String, ByVal gENC As System.Text.Encoding) As String
+    Private Function PadNameField(ByVal gLINE As String, ByVal gENC As System.Text.Encoding) As String
         Dim wb() As Byte = gENC.GetBytes(gLINE)
         Return gENC.GetString(wb, 0, 16) & gENC.GetString(wb, 16, 84).PadRight(84) & gENC.GetString(wb, 100, wb.Length - 100)
     End Function

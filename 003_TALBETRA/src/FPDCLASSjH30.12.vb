@@ -60,7 +60,7 @@ Partial Public Class FPDCLASSjH30
                     JISY01W1(wCol, wCount + wMax) = ""
                 Next
 
-                wLine = DJIY0701FAL(wLine, enc)
+                wLine = PadNameField(wLine, enc)
                 JISY01W1(0, wCount + wMax) = wLine.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")                '年度
                 JISY01W1(1, wCount + wMax) = wLine.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")                '表番号
                 JISY01W1(2, wCount + wMax) = wLine.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")                '保険者番号

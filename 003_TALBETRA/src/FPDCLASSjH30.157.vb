@@ -330,7 +330,7 @@ Partial Public Class FPDCLASSjH30
                     ' Fields 0 to 6 have commas, single and double quotes and semicolons
                     ' removed. Fields 0 to 2 are later concatenated into lookup filters and
                     ' SQL in DJIY07026F13.
-                    RDATA1 = DJIY0701FAL(RDATA1, sEncoding)
+                    RDATA1 = PadNameField(RDATA1, sEncoding)
                     JISYFDW2(0, f + l) = RDATA1.Substring(0, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")  '年度
                     JISYFDW2(1, f + l) = RDATA1.Substring(2, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")   'データ提出者
                     JISYFDW2(2, f + l) = RDATA1.Substring(4, 3).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") '保険者コード

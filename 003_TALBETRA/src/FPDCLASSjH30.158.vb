@@ -80,7 +80,7 @@ Partial Public Class FPDCLASSjH30
                     Next
                     ' Fields 0 to 6 have commas, single quotes, semicolons and double quotes
                     ' removed. Fields from slot 8 on are only trimmed.
-                    W_BUFF = DJIY0701FAL(W_BUFF, UENC)
+                    W_BUFF = PadNameField(W_BUFF, UENC)
                     JISYFDW2(0, NYOR + CTAT) = W_BUFF.Substring(0, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(1, NYOR + CTAT) = W_BUFF.Substring(2, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(2, NYOR + CTAT) = W_BUFF.Substring(4, 3).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
@@ -198,7 +198,7 @@ Partial Public Class FPDCLASSjH30
                     For JYYI As Integer = 0 To JISYFDW2.GetLength(0) - 1
                         JISYFDW2(JYYI, NYOR + CTAT) = ""
                     Next
-                    W_BUFF = DJIY0701FAL(W_BUFF, UENC)
+                    W_BUFF = PadNameField(W_BUFF, UENC)
                     JISYFDW2(0, NYOR + CTAT) = W_BUFF.Substring(0, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(1, NYOR + CTAT) = W_BUFF.Substring(2, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(2, NYOR + CTAT) = W_BUFF.Substring(4, 3).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
@@ -357,7 +357,7 @@ Partial Public Class FPDCLASSjH30
                     For JYYI As Integer = 0 To JISYFDW2.GetLength(0) - 1
                         JISYFDW2(JYYI, NYOR + CTAT) = ""
                     Next
-                    W_BUFF = DJIY0701FAL(W_BUFF, UENC)
+                    W_BUFF = PadNameField(W_BUFF, UENC)
                     JISYFDW2(0, NYOR + CTAT) = W_BUFF.Substring(0, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(1, NYOR + CTAT) = W_BUFF.Substring(2, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(2, NYOR + CTAT) = W_BUFF.Substring(4, 3).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")

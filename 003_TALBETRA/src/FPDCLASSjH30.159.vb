@@ -83,7 +83,7 @@ Partial Public Class FPDCLASSjH30
                     Next
                     ' Header fields, rows 0 to 6, have commas, apostrophes, semicolons and double
                     ' quotes removed. The body fields below are only trimmed.
-                    strREC = DJIY0701FAL(strREC, kks)
+                    strREC = PadNameField(strREC, kks)
                     JISYFDW2(0, iRECCNT + cnt) = strREC.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "") '優先度判定結果分割ヘッダ.レコード区分
                     JISYFDW2(1, iRECCNT + cnt) = strREC.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "") '優先度判定結果分割ヘッダ.データ種別
                     JISYFDW2(2, iRECCNT + cnt) = strREC.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "") '優先度判定結果分割ヘッダ.データ種別コード
@@ -215,7 +215,7 @@ Partial Public Class FPDCLASSjH30
                     For ii2 As Integer = 0 To JISYFDW2.GetLength(0) - 1
                         JISYFDW2(ii2, iRECCNT + cnt) = ""
                     Next
-                    strREC = DJIY0701FAL(strREC, kks)
+                    strREC = PadNameField(strREC, kks)
                     JISYFDW2(0, iRECCNT + cnt) = strREC.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "") '優先度判定結果分割ヘッダ.レコード区分
                     JISYFDW2(1, iRECCNT + cnt) = strREC.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "") '優先度判定結果分割ヘッダ.データ種別
                     JISYFDW2(2, iRECCNT + cnt) = strREC.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "") '優先度判定結果分割ヘッダ.データ種別コード

@@ -116,7 +116,7 @@ Partial Public Class FPDCLASSjH30
                     ' Fields 0 to 6 have trailing white space trimmed, then commas, single quotes,
                     ' semicolons and double quotes removed. From index 8 on, only trailing white
                     ' space is removed.
-                    buffRec = DJIY0701FAL(buffRec, System.Text.Encoding.GetEncoding(932))
+                    buffRec = PadNameField(buffRec, System.Text.Encoding.GetEncoding(932))
                     JISYFDW2(0, CurRec + RecStep) = buffRec.Substring(0, 2).TrimEnd(Nothing).Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")   'データ区分
                     JISYFDW2(1, CurRec + RecStep) = buffRec.Substring(2, 2).TrimEnd(Nothing).Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")   '処理区分
                     JISYFDW2(2, CurRec + RecStep) = buffRec.Substring(4, 3).TrimEnd(Nothing).Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")   '運行番号
@@ -323,7 +323,7 @@ Partial Public Class FPDCLASSjH30
                         JISYFDW2(col, CurRec + RecStep) = ""
                     Next
 
-                    buffRec = DJIY0701FAL(buffRec, System.Text.Encoding.GetEncoding(932))
+                    buffRec = PadNameField(buffRec, System.Text.Encoding.GetEncoding(932))
                     JISYFDW2(0, CurRec + RecStep) = buffRec.Substring(0, 2).TrimEnd(Nothing).Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")   'データ区分
                     JISYFDW2(1, CurRec + RecStep) = buffRec.Substring(2, 2).TrimEnd(Nothing).Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")   '処理区分
                     JISYFDW2(2, CurRec + RecStep) = buffRec.Substring(4, 3).TrimEnd(Nothing).Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")   '運行番号
@@ -475,7 +475,7 @@ Partial Public Class FPDCLASSjH30
                         JISYFDW2(col, CurRec + RecStep) = ""
                     Next
 
-                    buffRec = DJIY0701FAL(buffRec, System.Text.Encoding.GetEncoding(932))
+                    buffRec = PadNameField(buffRec, System.Text.Encoding.GetEncoding(932))
                     JISYFDW2(0, CurRec + RecStep) = buffRec.Substring(0, 2).TrimEnd(Nothing).Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")   'データ区分
                     JISYFDW2(1, CurRec + RecStep) = buffRec.Substring(2, 2).TrimEnd(Nothing).Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")   '処理区分
                     JISYFDW2(2, CurRec + RecStep) = buffRec.Substring(4, 3).TrimEnd(Nothing).Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")   '運行番号

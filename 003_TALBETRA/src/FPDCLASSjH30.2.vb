@@ -2,7 +2,7 @@ Partial Public Class FPDCLASSjH30
 
     '   JIS様式番号　４　質問　
     Public Function DJIALL13(ByVal gFILE As String) As Boolean
-        ' Loads one fixed-width file into JISYFDW2 by character positions (DJIY0701FAL first makes
+        ' Loads one fixed-width file into JISYFDW2 by character positions (PadNameField first makes
         ' the 84-byte name field 84 characters, so they match the byte layout), appending after earlier
         ' loads. Returns True only when at least one line was stored.
         Dim dataAll As String()
@@ -46,7 +46,7 @@ Partial Public Class FPDCLASSjH30
                 ' Empty lines are skipped, including the one a final CRLF leaves.
                 If dataAll(件数) = "" Then Continue For
                 dataLine = dataAll(件数)
-                dataLine = DJIY0701FAL(dataLine, Enc)
+                dataLine = PadNameField(dataLine, Enc)
                 Ｌ件数 = Ｌ件数 + 1
 
                 ' All 201 fields are cleared first, so fields never set below read as "" rather

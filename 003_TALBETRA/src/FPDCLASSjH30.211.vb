@@ -92,7 +92,7 @@ Partial Public Class FPDCLASSjH30
                     ' Only fields 0 to 6 lose commas, single quotes, semicolons and double quotes.
                     ' Later fields keep them and only lose trailing spaces. Leading spaces are
                     ' kept in every field.
-                    pLine = DJIY0701FAL(pLine, uEncoding)
+                    pLine = PadNameField(pLine, uEncoding)
                     JISYFDW2(0, ROW + ss1ROW) = pLine.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")                          '	レコード種別番号	データ元ファイルの行
                     JISYFDW2(1, ROW + ss1ROW) = pLine.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")                          '	診療識別	データ元ファイルの行
                     JISYFDW2(2, ROW + ss1ROW) = pLine.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")                          '	都道府県番号	データ元ファイルの行
@@ -260,7 +260,7 @@ Partial Public Class FPDCLASSjH30
                         JISYFDW2(I, ROW + ss1ROW) = ""
                     Next
                     ' As in DJIY0801F01, only fields 0 to 6 lose commas, quotes and semicolons.
-                    pLine = DJIY0701FAL(pLine, uEncoding)
+                    pLine = PadNameField(pLine, uEncoding)
                     JISYFDW2(0, ROW + ss1ROW) = pLine.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")                          '	レコード種別番号	データ元ファイルの行
                     JISYFDW2(1, ROW + ss1ROW) = pLine.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")                          '	診療識別	データ元ファイルの行
                     JISYFDW2(2, ROW + ss1ROW) = pLine.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")                          '	都道府県番号	データ元ファイルの行

@@ -93,7 +93,7 @@ Partial Public Class FPDCLASSjH30
                             JISYFDW2(r2, f_now + f_org) = ""
                         Next
 
-                        LINE = DJIY0701FAL(LINE, enc)
+                        LINE = PadNameField(LINE, enc)
                         JISYFDW2(0, f_now + f_org) = LINE.Substring(0, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") '//帳票
                         JISYFDW2(1, f_now + f_org) = LINE.Substring(2, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") '//レコード
                         JISYFDW2(2, f_now + f_org) = LINE.Substring(4, 3).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") '//行番号
@@ -275,7 +275,7 @@ Partial Public Class FPDCLASSjH30
                             JISYFDW2(r2, f_now + f_org) = ""
                         Next
 
-                        LINE = DJIY0701FAL(LINE, enc)
+                        LINE = PadNameField(LINE, enc)
                         JISYFDW2(0, f_now + f_org) = LINE.Substring(0, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") '//帳票
                         JISYFDW2(1, f_now + f_org) = LINE.Substring(2, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") '//レコード
                         JISYFDW2(2, f_now + f_org) = LINE.Substring(4, 3).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") '//行番号
@@ -441,7 +441,7 @@ Partial Public Class FPDCLASSjH30
                             JISYFDW2(r2, f_now + f_org) = ""
                         Next
 
-                        LINE = DJIY0701FAL(LINE, enc)
+                        LINE = PadNameField(LINE, enc)
                         JISYFDW2(0, f_now + f_org) = LINE.Substring(0, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") '//帳票
                         JISYFDW2(1, f_now + f_org) = LINE.Substring(2, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") '//レコード
                         JISYFDW2(2, f_now + f_org) = LINE.Substring(4, 3).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") '//行番号

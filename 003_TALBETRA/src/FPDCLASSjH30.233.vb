@@ -268,7 +268,7 @@ Partial Public Class FPDCLASSjH30
             Dim sR As String = ""               '1行読込み
             Dim sEnc As System.Text.Encoding
             sEnc = System.Text.Encoding.GetEncoding(932)
-            ' Code page 932 is Shift-JIS. The layout is in bytes; DJIY0701FAL pads the name field so
+            ' Code page 932 is Shift-JIS. The layout is in bytes; PadNameField pads the name field so
             ' that the Substring positions below, which count characters, match it.
             Dim sRW As New IO.StreamReader(gFILE, sEnc)
             Dim sCsv As String = sRW.ReadToEnd()
@@ -327,7 +327,7 @@ Partial Public Class FPDCLASSjH30
                     Next
                     ' Fields 0 to 6 drop commas, single and double quotes and semicolons, because
                     ' fields 0 to 2 are later pasted as text into SQL and lookup conditions.
-                    sR = DJIY0701FAL(sR, sEnc)
+                    sR = PadNameField(sR, sEnc)
                     JISYFDW2(0, iIns + iCnt) = sR.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(1, iIns + iCnt) = sR.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(2, iIns + iCnt) = sR.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")

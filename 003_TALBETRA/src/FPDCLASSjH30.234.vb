@@ -77,7 +77,7 @@ Partial Public Class FPDCLASSjH30
                         ' Header fields 0-6 are the same in all three loaders. They are stripped
                         ' of comma, apostrophe, semicolon and double quote. Detail fields from
                         ' position 100 on are only trimmed at the end.
-                        LINEX = DJIY0701FAL(LINEX, EncodingJIS)
+                        LINEX = PadNameField(LINEX, EncodingJIS)
                         JISYFDW2(0, LCOUNT + i310) = LINEX.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") 'レコード区分
                         JISYFDW2(1, LCOUNT + i310) = LINEX.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") '識別区分
                         JISYFDW2(2, LCOUNT + i310) = LINEX.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") '事業所番号
@@ -186,7 +186,7 @@ Partial Public Class FPDCLASSjH30
                             JISYFDW2(i20, LCOUNT + i310) = ""
                         Next i20
 
-                        LINEX = DJIY0701FAL(LINEX, EncodingJIS)
+                        LINEX = PadNameField(LINEX, EncodingJIS)
                         JISYFDW2(0, LCOUNT + i310) = LINEX.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") 'レコード区分
                         JISYFDW2(1, LCOUNT + i310) = LINEX.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") '識別区分
                         JISYFDW2(2, LCOUNT + i310) = LINEX.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") '事業所番号
@@ -359,7 +359,7 @@ Partial Public Class FPDCLASSjH30
                             JISYFDW2(i20, LCOUNT + i310) = ""
                         Next i20
 
-                        LINEX = DJIY0701FAL(LINEX, EncodingJIS)
+                        LINEX = PadNameField(LINEX, EncodingJIS)
                         JISYFDW2(0, LCOUNT + i310) = LINEX.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") 'レコード区分
                         JISYFDW2(1, LCOUNT + i310) = LINEX.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") '識別区分
                         JISYFDW2(2, LCOUNT + i310) = LINEX.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") '事業所番号

@@ -62,7 +62,7 @@ Partial Public Class FPDCLASSjH30
                     Next
                     ' Header columns 0 to 6 have commas, single quotes, semicolons and double
                     ' quotes removed. Amount columns are only trimmed.
-                    w = DJIY0701FAL(w, S)
+                    w = PadNameField(w, S)
                     JISYFDW2(0, x + J) = w.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")     't
                     JISYFDW2(1, x + J) = w.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")     'bc
                     JISYFDW2(2, x + J) = w.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")     '複数行
@@ -143,7 +143,7 @@ Partial Public Class FPDCLASSjH30
                     For i As Integer = 0 To JISYFDW2.GetLength(0) - 1
                         JISYFDW2(i, x + J) = ""
                     Next
-                    w = DJIY0701FAL(w, S)
+                    w = PadNameField(w, S)
                     JISYFDW2(0, x + J) = w.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")     't
                     JISYFDW2(1, x + J) = w.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")     'bc
                     JISYFDW2(2, x + J) = w.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")     '複数行
@@ -287,7 +287,7 @@ Partial Public Class FPDCLASSjH30
                     For i As Integer = 0 To JISYFDW2.GetLength(0) - 1
                         JISYFDW2(i, x + J) = ""
                     Next
-                    w = DJIY0701FAL(w, S)
+                    w = PadNameField(w, S)
                     JISYFDW2(0, x + J) = w.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")     't
                     JISYFDW2(1, x + J) = w.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")     'bc
                     JISYFDW2(2, x + J) = w.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")     '複数行

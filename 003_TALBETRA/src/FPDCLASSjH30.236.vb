@@ -84,11 +84,11 @@ Partial Public Class FPDCLASSjH30
                     For j As Integer = 0 To JISYFDW2.GetLength(0) - 1
                         JISYFDW2(j, cnt + dtst_idx) = ""
                     Next
-                    ' DJIY0701FAL pads the name field, so the character offsets match the byte
+                    ' PadNameField pads the name field, so the character offsets match the byte
                     ' layout. Only the header
                     ' fields in rows 0 to 6 have , ' ; and " removed; the later fields are only
                     ' trimmed.
-                    iW1 = DJIY0701FAL(iW1, w_enc)
+                    iW1 = PadNameField(iW1, w_enc)
                     JISYFDW2(0, cnt + dtst_idx) = iW1.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(1, cnt + dtst_idx) = iW1.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(2, cnt + dtst_idx) = iW1.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
@@ -263,7 +263,7 @@ Partial Public Class FPDCLASSjH30
                     For j As Integer = 0 To JISYFDW2.GetLength(0) - 1
                         JISYFDW2(j, cnt + dtst_idx) = ""
                     Next
-                    iW1 = DJIY0701FAL(iW1, w_enc)
+                    iW1 = PadNameField(iW1, w_enc)
                     JISYFDW2(0, cnt + dtst_idx) = iW1.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(1, cnt + dtst_idx) = iW1.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(2, cnt + dtst_idx) = iW1.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
@@ -428,7 +428,7 @@ Partial Public Class FPDCLASSjH30
                     For j As Integer = 0 To JISYFDW2.GetLength(0) - 1
                         JISYFDW2(j, cnt + dtst_idx) = ""
                     Next
-                    iW1 = DJIY0701FAL(iW1, w_enc)
+                    iW1 = PadNameField(iW1, w_enc)
                     JISYFDW2(0, cnt + dtst_idx) = iW1.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(1, cnt + dtst_idx) = iW1.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(2, cnt + dtst_idx) = iW1.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")

@@ -99,7 +99,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' Only slots 0 to 6 drop commas, single quotes, semicolons and double quotes.
                     ' Later fields keep them and are only right-trimmed.
-                    BUF = DJIY0701FAL(BUF, Encoding)
+                    BUF = PadNameField(BUF, Encoding)
                     JISYFDW2(0, a + xs) = BUF.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")           'レコード識別番号
                     JISYFDW2(1, a + xs) = BUF.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")           'データ識別番号
                     JISYFDW2(2, a + xs) = BUF.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")           '内部処理識別コード
@@ -323,7 +323,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' Only slots 0 to 6 drop commas, quotes and semicolons. The answer fields keep
                     ' them.
-                    BUF = DJIY0701FAL(BUF, Encoding)
+                    BUF = PadNameField(BUF, Encoding)
                     JISYFDW2(0, a + xs) = BUF.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")           'レコード識別番号
                     JISYFDW2(1, a + xs) = BUF.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")           'データ識別番号
                     JISYFDW2(2, a + xs) = BUF.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")           '内部処理識別コード

@@ -84,7 +84,7 @@ Partial Public Class FPDCLASSjH30
                     Next
                     ' Fields 0 to 6 have commas, single quotes, semicolons and double quotes
                     ' removed. The fields from 8 onward are only trimmed.
-                    RECORD = DJIY0701FAL(RECORD, ENCODE)
+                    RECORD = PadNameField(RECORD, ENCODE)
                     JISYFDW2(0, endDRC + startDRC) = RECORD.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(1, endDRC + startDRC) = RECORD.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(2, endDRC + startDRC) = RECORD.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
@@ -257,7 +257,7 @@ Partial Public Class FPDCLASSjH30
                     For x As Integer = 0 To JISYFDW2.GetLength(0) - 1
                         JISYFDW2(x, endDRC + startDRC) = ""
                     Next
-                    RECORD = DJIY0701FAL(RECORD, ENCODE)
+                    RECORD = PadNameField(RECORD, ENCODE)
                     JISYFDW2(0, endDRC + startDRC) = RECORD.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(1, endDRC + startDRC) = RECORD.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(2, endDRC + startDRC) = RECORD.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")

@@ -21,7 +21,7 @@ Partial Public Class FPDCLASSjH30
             Dim STR As String = ""
 
             ' Code page 932 is Shift-JIS. Every Substring offset below counts decoded characters,
-            ' not bytes. DJIY0701FAL first makes the 84-byte name field 84 characters, so the
+            ' not bytes. PadNameField first makes the 84-byte name field 84 characters, so the
             ' offsets after it match the byte layout.
             Dim sjis As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
             Dim br As New StreamReader(gFILE, sjis)
@@ -86,7 +86,7 @@ Partial Public Class FPDCLASSjH30
                         ' Only the code and comment fields (rows 0-6) lose commas, apostrophes,
                         ' semicolons and double quotes. Amount fields from row 8 on are only
                         ' right-trimmed and keep those characters.
-                        STR = DJIY0701FAL(STR, sjis)
+                        STR = PadNameField(STR, sjis)
                         JISYFDW2(00, MINS + MAX) = STR.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "") '月集計コード
                         JISYFDW2(01, MINS + MAX) = STR.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "") 'レセプト種別コード
                         JISYFDW2(02, MINS + MAX) = STR.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "") '診療年月
@@ -252,7 +252,7 @@ Partial Public Class FPDCLASSjH30
                         For jj As Integer = 0 To JISYFDW2.GetLength(0) - 1
                             JISYFDW2(jj, MINS + MAX) = ""
                         Next
-                        STR = DJIY0701FAL(STR, sjis)
+                        STR = PadNameField(STR, sjis)
                         JISYFDW2(00, MINS + MAX) = STR.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "") '月集計コード
                         JISYFDW2(01, MINS + MAX) = STR.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "") 'レセプト種別コード
                         JISYFDW2(02, MINS + MAX) = STR.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "") '診療年月

@@ -68,7 +68,7 @@ Partial Public Class FPDCLASSjH30
                 ' and double quotes, and semicolons are then removed. A line must be at least 1023
                 ' characters long, because the last field ends at 1010 + 13. A shorter line makes
                 ' Substring throw, and the function returns False.
-                strWK = DJIY0701FAL(strWK, cp943)
+                strWK = PadNameField(strWK, cp943)
                 JISYFDW2(0, jw + i2) = strWK.Substring(0, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                 JISYFDW2(1, jw + i2) = strWK.Substring(2, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                 JISYFDW2(2, jw + i2) = strWK.Substring(4, 3).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")

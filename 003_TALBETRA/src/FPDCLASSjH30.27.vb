@@ -106,7 +106,7 @@ Partial Public Class FPDCLASSjH30
                     ' Fields 0 to 6 are trimmed at the end and have commas, apostrophes,
                     ' semicolons and double quotes removed. Later fields are only trimmed at the
                     ' end.
-                    LINE_D = DJIY0701FAL(LINE_D, objEnc)
+                    LINE_D = PadNameField(LINE_D, objEnc)
                     JISYFDW2(0, WW_index_Cnt + WW_index_MAX) = LINE_D.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") '1	市町村レコードのレコード識別コード
                     JISYFDW2(1, WW_index_Cnt + WW_index_MAX) = LINE_D.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") '2	市町村レコードの識別コード
                     JISYFDW2(2, WW_index_Cnt + WW_index_MAX) = LINE_D.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") '3	市町村コード

@@ -83,7 +83,7 @@ Partial Public Class FPDCLASSjH30
                     ' Fields 0-6 (characters 0-99) also lose commas, single quotes, semicolons and
                     ' double quotes (Chr(34)). Fields from character 100 on are only
                     ' right-trimmed.
-                    strBUF = DJIY0701FAL(strBUF, objEncoding)
+                    strBUF = PadNameField(strBUF, objEncoding)
                     JISYFDW2(0, Y1 + Y) = strBUF.Substring(0, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")
                     JISYFDW2(1, Y1 + Y) = strBUF.Substring(2, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")
                     JISYFDW2(2, Y1 + Y) = strBUF.Substring(4, 3).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")
@@ -249,7 +249,7 @@ Partial Public Class FPDCLASSjH30
                     Next
 
                     ' Fields 0-6 share the "01" layout and cleaning.
-                    strBUF = DJIY0701FAL(strBUF, objEncoding)
+                    strBUF = PadNameField(strBUF, objEncoding)
                     JISYFDW2(0, Y1 + Y) = strBUF.Substring(0, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")
                     JISYFDW2(1, Y1 + Y) = strBUF.Substring(2, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")
                     JISYFDW2(2, Y1 + Y) = strBUF.Substring(4, 3).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")

@@ -92,7 +92,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' Fields 0 to 6 span characters 0 to 99 and have commas, single quotes,
                     ' semicolons and double quotes removed. Fields 8 onward are only trimmed.
-                    VDATA1 = DJIY0701FAL(VDATA1, enc)
+                    VDATA1 = PadNameField(VDATA1, enc)
                     JISYFDW2(0, LineCount + CodeWK) = VDATA1.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") 'レコード区分
                     JISYFDW2(1, LineCount + CodeWK) = VDATA1.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") '記録（データ）区分
                     JISYFDW2(2, LineCount + CodeWK) = VDATA1.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") '情報（データ）区分
@@ -269,7 +269,7 @@ Partial Public Class FPDCLASSjH30
                         JISYFDW2(i, LineCount + CodeWK) = ""
                     Next i
 
-                    VDATA1 = DJIY0701FAL(VDATA1, enc)
+                    VDATA1 = PadNameField(VDATA1, enc)
                     JISYFDW2(0, LineCount + CodeWK) = VDATA1.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") 'レコード区分
                     JISYFDW2(1, LineCount + CodeWK) = VDATA1.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") '記録（データ）区分
                     JISYFDW2(2, LineCount + CodeWK) = VDATA1.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") '情報（データ）区分

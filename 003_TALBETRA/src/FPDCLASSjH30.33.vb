@@ -92,7 +92,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' Only these header text fields have comma, single quote, semicolon and double
                     ' quote removed. The amount and count fields below are only right-trimmed.
-                    sLine = DJIY0701FAL(sLine, enc)
+                    sLine = PadNameField(sLine, enc)
                     JISYFDW2(0, iLineFDW2 + iMaxCol) = sLine.Substring(0, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") ' データ種
                     JISYFDW2(1, iLineFDW2 + iMaxCol) = sLine.Substring(2, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") ' レセプト番号
                     JISYFDW2(2, iLineFDW2 + iMaxCol) = sLine.Substring(4, 3).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") ' レコード番号
@@ -223,7 +223,7 @@ Partial Public Class FPDCLASSjH30
                         JISYFDW2(ij, iLineFDW2 + iMaxCol) = ""
                     Next
 
-                    sLine = DJIY0701FAL(sLine, enc)
+                    sLine = PadNameField(sLine, enc)
                     JISYFDW2(0, iLineFDW2 + iMaxCol) = sLine.Substring(0, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") ' データ種
                     JISYFDW2(1, iLineFDW2 + iMaxCol) = sLine.Substring(2, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") ' レセプト番号
                     JISYFDW2(2, iLineFDW2 + iMaxCol) = sLine.Substring(4, 3).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") ' レコード番号
@@ -360,7 +360,7 @@ Partial Public Class FPDCLASSjH30
                         JISYFDW2(ij, iLineFDW2 + iMaxCol) = ""
                     Next
 
-                    sLine = DJIY0701FAL(sLine, enc)
+                    sLine = PadNameField(sLine, enc)
                     JISYFDW2(0, iLineFDW2 + iMaxCol) = sLine.Substring(0, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") ' データ種
                     JISYFDW2(1, iLineFDW2 + iMaxCol) = sLine.Substring(2, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") ' レセプト番号
                     JISYFDW2(2, iLineFDW2 + iMaxCol) = sLine.Substring(4, 3).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") ' レコード番号
@@ -516,7 +516,7 @@ Partial Public Class FPDCLASSjH30
                         JISYFDW2(ij, iLineFDW2 + iMaxCol) = ""
                     Next
 
-                    sLine = DJIY0701FAL(sLine, enc)
+                    sLine = PadNameField(sLine, enc)
                     JISYFDW2(0, iLineFDW2 + iMaxCol) = sLine.Substring(0, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") ' データ種
                     JISYFDW2(1, iLineFDW2 + iMaxCol) = sLine.Substring(2, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") ' レセプト番号
                     JISYFDW2(2, iLineFDW2 + iMaxCol) = sLine.Substring(4, 3).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") ' レコード番号

@@ -67,7 +67,7 @@ Partial Public Class FPDCLASSjH30
                     Next
                     ' Fields 0 to 6 have commas, single quotes, semicolons and double quotes
                     ' removed. Fields from 8 on are only right-trimmed.
-                    sData = DJIY0701FAL(sData, enc)
+                    sData = PadNameField(sData, enc)
                     JISYFDW2(0, dataCnt + cnt) = sData.Substring(0, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
 
                     JISYFDW2(1, dataCnt + cnt) = sData.Substring(2, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
@@ -246,7 +246,7 @@ Partial Public Class FPDCLASSjH30
                     For arrayX As Integer = 0 To JISYFDW2.GetLength(0) - 1
                         JISYFDW2(arrayX, dataCnt + cnt) = ""
                     Next
-                    sData = DJIY0701FAL(sData, enc)
+                    sData = PadNameField(sData, enc)
                     JISYFDW2(0, dataCnt + cnt) = sData.Substring(0, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
 
                     JISYFDW2(1, dataCnt + cnt) = sData.Substring(2, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")

@@ -17,7 +17,7 @@ Partial Public Class FPDCLASSjH30
 
             Dim sLINES() As String = Nothing
             Dim sLINE As String = ""
-            ' Code page 932 is Shift-JIS. The layout is in bytes; DJIY0701FAL pads the name field so
+            ' Code page 932 is Shift-JIS. The layout is in bytes; PadNameField pads the name field so
             ' that the Substring positions below, which count characters, match it.
             Dim sENCODE As Encoding = Encoding.GetEncoding(932)
             Dim sSR As StreamReader = New StreamReader(gFILE, sENCODE)
@@ -76,7 +76,7 @@ Partial Public Class FPDCLASSjH30
                     ' Header fields 0 to 6 cover characters 0 to 99 and have commas, single
                     ' quotes, semicolons and double quotes removed. Fields from 100 on are only
                     ' trimmed.
-                    sLINE = DJIY0701FAL(sLINE, sENCODE)
+                    sLINE = PadNameField(sLINE, sENCODE)
                     JISYFDW2(0, sW + sCOL) = sLINE.Substring(0, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(1, sW + sCOL) = sLINE.Substring(2, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(2, sW + sCOL) = sLINE.Substring(4, 3).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
@@ -233,7 +233,7 @@ Partial Public Class FPDCLASSjH30
                     For j As Integer = 0 To JISYFDW2.GetLength(0) - 1
                         JISYFDW2(j, sW + sCOL) = ""
                     Next
-                    sLINE = DJIY0701FAL(sLINE, sENCODE)
+                    sLINE = PadNameField(sLINE, sENCODE)
                     JISYFDW2(0, sW + sCOL) = sLINE.Substring(0, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(1, sW + sCOL) = sLINE.Substring(2, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(2, sW + sCOL) = sLINE.Substring(4, 3).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")

@@ -34,7 +34,7 @@ Partial Public Class FPDCLASSjH30
             fileIN = Nothing
             Dim wTxtKMK As String = ""
 
-            ' Code page 932 is Shift-JIS. The layout is in bytes; DJIY0701FAL pads the name field so
+            ' Code page 932 is Shift-JIS. The layout is in bytes; PadNameField pads the name field so
             ' that the Substring positions below, which count characters, match it.
             Dim enc As Encoding = Encoding.GetEncoding(932) ' shift-jis
             ' バッファを指定してStreamReaderを開く
@@ -112,7 +112,7 @@ Partial Public Class FPDCLASSjH30
 
                         ' Only fields 0 to 6 have commas, apostrophes, semicolons and double
                         ' quotes removed; from index 8 on, values are only right-trimmed.
-                        wTxtKMK = DJIY0701FAL(wTxtKMK, enc)
+                        wTxtKMK = PadNameField(wTxtKMK, enc)
                         JISYFDW2(0, wSetCN + wCountNo) = wTxtKMK.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")        '１１．レコード番号=1～11
                         JISYFDW2(1, wSetCN + wCountNo) = wTxtKMK.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")         '２．枝番号
                         JISYFDW2(2, wSetCN + wCountNo) = wTxtKMK.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")     '３．介護保険者番号
@@ -276,7 +276,7 @@ Partial Public Class FPDCLASSjH30
                         Next
 
 
-                        wTxtKMK = DJIY0701FAL(wTxtKMK, enc)
+                        wTxtKMK = PadNameField(wTxtKMK, enc)
                         JISYFDW2(0, wSetCN + wCountNo) = wTxtKMK.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")        '１１．レコード番号=1～11
                         JISYFDW2(1, wSetCN + wCountNo) = wTxtKMK.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")         '２．枝番号
                         JISYFDW2(2, wSetCN + wCountNo) = wTxtKMK.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")     '３．介護保険者番号

@@ -107,14 +107,14 @@ Partial Public Class FPDCLASSjH30
 
                     ' Columns 0 to 6 have commas, semicolons, and single and double quotes
                     ' removed. Columns 8 and up are only trimmed and keep those characters.
-                    strRec = DJIY0701FAL(strRec, enc)
+                    strRec = PadNameField(strRec, enc)
                     JISYFDW2(0, SEQESREK + sRow) = strRec.Substring(0, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") 'レコード種別
                     JISYFDW2(1, SEQESREK + sRow) = strRec.Substring(2, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") 'レセプト番号
                     JISYFDW2(2, SEQESREK + sRow) = strRec.Substring(4, 3).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") 'レコード番号
                     JISYFDW2(3, SEQESREK + sRow) = strRec.Substring(7, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") '情報区分
                     JISYFDW2(4, SEQESREK + sRow) = strRec.Substring(9, 6).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") '検査・手術枝番
                     JISYFDW2(5, SEQESREK + sRow) = strRec.Substring(15, 1).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") '行為数量レコード数
-                    ' DJIY0701FAL has padded this 84-byte name to 84 characters, so the offsets
+                    ' PadNameField has padded this 84-byte name to 84 characters, so the offsets
                     ' after it match the byte layout.
                     JISYFDW2(6, SEQESREK + sRow) = strRec.Substring(16, 84).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") '行為名称
                     JISYFDW2(8, SEQESREK + sRow) = strRec.Substring(100, 13).TrimEnd() 'No.39 変更
@@ -271,7 +271,7 @@ Partial Public Class FPDCLASSjH30
                         JISYFDW2(ij, SEQESREK + sRow) = ""
                     Next
 
-                    strRec = DJIY0701FAL(strRec, enc)
+                    strRec = PadNameField(strRec, enc)
                     JISYFDW2(0, SEQESREK + sRow) = strRec.Substring(0, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") 'レコード種別
                     JISYFDW2(1, SEQESREK + sRow) = strRec.Substring(2, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") 'レセプト番号
                     JISYFDW2(2, SEQESREK + sRow) = strRec.Substring(4, 3).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") 'レコード番号
@@ -431,7 +431,7 @@ Partial Public Class FPDCLASSjH30
                         Next
 
 
-                        strRec = DJIY0701FAL(strRec, enc)
+                        strRec = PadNameField(strRec, enc)
                         JISYFDW2(0, SEQESREK + sRow) = strRec.Substring(0, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") 'レコード種別
                         JISYFDW2(1, SEQESREK + sRow) = strRec.Substring(2, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") 'レセプト番号
                         JISYFDW2(2, SEQESREK + sRow) = strRec.Substring(4, 3).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") 'レコード番号

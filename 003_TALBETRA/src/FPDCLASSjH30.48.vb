@@ -25,7 +25,7 @@ Partial Public Class FPDCLASSjH30
             Dim strREC As String = ""              '読込レコードデータ
             'ファイル読込用にストリーム作成
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
-            ' Code page 932 is Shift-JIS. The layout is in bytes; DJIY0701FAL pads the name field so
+            ' Code page 932 is Shift-JIS. The layout is in bytes; PadNameField pads the name field so
             ' that the Substring positions below, which count characters, match it.
             Dim br As New System.IO.StreamReader(gFILE, enc)
 
@@ -104,7 +104,7 @@ Partial Public Class FPDCLASSjH30
                     Next
                     ' Code fields are right-trimmed and have commas, single quotes, semicolons and
                     ' double quotes removed. Amount fields are only right-trimmed.
-                    strREC = DJIY0701FAL(strREC, enc)
+                    strREC = PadNameField(strREC, enc)
                     JISYFDW2(0, lngROW + lngCOL) = strREC.Substring(0, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(1, lngROW + lngCOL) = strREC.Substring(2, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(2, lngROW + lngCOL) = strREC.Substring(4, 3).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
@@ -284,7 +284,7 @@ Partial Public Class FPDCLASSjH30
                     Next
                     ' The layout matches the "01" record, with code fields stripped of , ' ; and
                     ' ".
-                    strREC = DJIY0701FAL(strREC, enc)
+                    strREC = PadNameField(strREC, enc)
                     JISYFDW2(0, lngROW + lngCOL) = strREC.Substring(0, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(1, lngROW + lngCOL) = strREC.Substring(2, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(2, lngROW + lngCOL) = strREC.Substring(4, 3).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
@@ -456,7 +456,7 @@ Partial Public Class FPDCLASSjH30
                         JISYFDW2(ii, lngROW + lngCOL) = ""
                     Next
                     ' The code-field layout is the same as in the "01" and "02" readers.
-                    strREC = DJIY0701FAL(strREC, enc)
+                    strREC = PadNameField(strREC, enc)
                     JISYFDW2(0, lngROW + lngCOL) = strREC.Substring(0, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(1, lngROW + lngCOL) = strREC.Substring(2, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(2, lngROW + lngCOL) = strREC.Substring(4, 3).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")

@@ -25,7 +25,7 @@ Partial Public Class FPDCLASSjH30
             Dim VBparts() As String
             Dim XR As String = ""
 
-            ' Code page 932 is Shift-JIS. The layout is in bytes; DJIY0701FAL pads the name field so
+            ' Code page 932 is Shift-JIS. The layout is in bytes; PadNameField pads the name field so
             ' that the Substring positions below, which count characters, match it.
             Dim enc As System.Text.Encoding =
             System.Text.Encoding.GetEncoding(932)
@@ -98,7 +98,7 @@ Partial Public Class FPDCLASSjH30
                         For j As Integer = 0 To JISYFDW2.GetLength(0) - 1
                             JISYFDW2(j, rsu + num) = ""
                         Next
-                        XR = DJIY0701FAL(XR, enc)
+                        XR = PadNameField(XR, enc)
                         JISYFDW2(0, rsu + num) = XR.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") '0 提供年月
                         JISYFDW2(1, rsu + num) = XR.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") '1 保険者番号
                         JISYFDW2(2, rsu + num) = XR.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") '2 交換情報識別番号

@@ -23,7 +23,7 @@ Partial Public Class FPDCLASSjH30
             Dim BUFARR() As String = Nothing
             Dim BUFDATA As String = ""
 
-            ' Code page 932 is Shift-JIS. The layout is in bytes; DJIY0701FAL pads the name field so
+            ' Code page 932 is Shift-JIS. The layout is in bytes; PadNameField pads the name field so
             ' that the Substring positions below, which count characters, match it.
             Dim code As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
             Dim sr As New System.IO.StreamReader(gFILE, code)
@@ -87,7 +87,7 @@ Partial Public Class FPDCLASSjH30
 
                     ' Commas, both kinds of quote and semicolons are removed from these
                     ' identifying text fields. The count fields below are only right-trimmed.
-                    BUFDATA = DJIY0701FAL(BUFDATA, code)
+                    BUFDATA = PadNameField(BUFDATA, code)
                     JISYFDW2(0, DATALIST + ARRY2BOTTOM) = BUFDATA.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "") '項目定義子
                     JISYFDW2(1, DATALIST + ARRY2BOTTOM) = BUFDATA.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "") '検索番号
                     JISYFDW2(2, DATALIST + ARRY2BOTTOM) = BUFDATA.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "") '表示識別
@@ -247,7 +247,7 @@ Partial Public Class FPDCLASSjH30
                         JISYFDW2(GC, DATALIST + ARRY2BOTTOM) = ""
                     Next
 
-                    BUFDATA = DJIY0701FAL(BUFDATA, code)
+                    BUFDATA = PadNameField(BUFDATA, code)
                     JISYFDW2(0, DATALIST + ARRY2BOTTOM) = BUFDATA.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "") '項目定義子
                     JISYFDW2(1, DATALIST + ARRY2BOTTOM) = BUFDATA.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "") '検索番号
                     JISYFDW2(2, DATALIST + ARRY2BOTTOM) = BUFDATA.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "") '表示識別

@@ -39,7 +39,7 @@ Partial Public Class FPDCLASSjH30
             'ファイル読込
             Dim objReader As New System.IO.StreamReader(gFILE,
                                                          SJIS)
-            ' Code page 932 is Shift-JIS. The layout is in bytes; DJIY0701FAL pads the name field so
+            ' Code page 932 is Shift-JIS. The layout is in bytes; PadNameField pads the name field so
             ' that the Substring positions below, which count characters, match it.
             Dim wALL As String = objReader.ReadToEnd()
             Dim wSTART As Integer = 0
@@ -102,7 +102,7 @@ Partial Public Class FPDCLASSjH30
 
                 ' Only fields 0 to 6 have commas, quotes and semicolons removed; later fields are
                 ' only trimmed.
-                w = DJIY0701FAL(w, SJIS)
+                w = PadNameField(w, SJIS)
                 JISYFDW2(0, wMAX + wSTART) = w.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") '~メーカーコード (2)				2
                 JISYFDW2(1, wMAX + wSTART) = w.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") '~測定項目区分            (2)  4
                 JISYFDW2(2, wMAX + wSTART) = w.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") '~機種区分                (3)  7

@@ -13,7 +13,7 @@ Partial Public Class FPDCLASSjH30
 
             Dim tArray() As String = Nothing
             Dim rstr As String = ""
-            ' Code page 932 is Shift-JIS. The layout is in bytes; DJIY0701FAL pads the name field so
+            ' Code page 932 is Shift-JIS. The layout is in bytes; PadNameField pads the name field so
             ' that the Substring positions below, which count characters, match it.
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
 
@@ -80,7 +80,7 @@ Partial Public Class FPDCLASSjH30
 
                         ' Text fields 0 to 6 have commas, single quotes, semicolons and double
                         ' quotes removed. Fields from row 8 on are only right-trimmed.
-                        rstr = DJIY0701FAL(rstr, enc)
+                        rstr = PadNameField(rstr, enc)
                         JISYFDW2(0, rcnt + tcnt) = rstr.Substring(0, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")
                         JISYFDW2(1, rcnt + tcnt) = rstr.Substring(2, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")
                         JISYFDW2(2, rcnt + tcnt) = rstr.Substring(4, 3).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")
@@ -216,7 +216,7 @@ Partial Public Class FPDCLASSjH30
                             JISYFDW2(j, rcnt + tcnt) = ""
                         Next
 
-                        rstr = DJIY0701FAL(rstr, enc)
+                        rstr = PadNameField(rstr, enc)
                         JISYFDW2(0, rcnt + tcnt) = rstr.Substring(0, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")
                         JISYFDW2(1, rcnt + tcnt) = rstr.Substring(2, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")
                         JISYFDW2(2, rcnt + tcnt) = rstr.Substring(4, 3).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")
@@ -354,7 +354,7 @@ Partial Public Class FPDCLASSjH30
                             JISYFDW2(j, rcnt + tcnt) = ""
                         Next
 
-                        rstr = DJIY0701FAL(rstr, enc)
+                        rstr = PadNameField(rstr, enc)
                         JISYFDW2(0, rcnt + tcnt) = rstr.Substring(0, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")
                         JISYFDW2(1, rcnt + tcnt) = rstr.Substring(2, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")
                         JISYFDW2(2, rcnt + tcnt) = rstr.Substring(4, 3).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")

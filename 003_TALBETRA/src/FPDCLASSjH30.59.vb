@@ -17,7 +17,7 @@ Partial Public Class FPDCLASSjH30
         Try
             If System.IO.File.Exists(gFILE) = False Then Exit Function
             Dim r As String = ""
-            ' Code page 932 is Shift-JIS. The layout is in bytes; DJIY0701FAL pads the name field so
+            ' Code page 932 is Shift-JIS. The layout is in bytes; PadNameField pads the name field so
             ' that the Substring positions below, which count characters, match it.
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
             Dim cnt As Integer
@@ -81,7 +81,7 @@ Partial Public Class FPDCLASSjH30
                     Next
                     ' Text fields 0 to 6 have commas, single quotes, semicolons and double quotes
                     ' removed. Fields 8 onward are only trimmed.
-                    r = DJIY0701FAL(r, enc)
+                    r = PadNameField(r, enc)
                     JISYFDW2(0, cnt + PNTF) = r.Substring(0, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
 
                     JISYFDW2(1, cnt + PNTF) = r.Substring(2, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
@@ -229,7 +229,7 @@ Partial Public Class FPDCLASSjH30
                         For pcnt = 0 To JISYFDW2.GetLength(0) - 1
                             JISYFDW2(pcnt, cnt + PNTF) = ""
                         Next
-                        r = DJIY0701FAL(r, enc)
+                        r = PadNameField(r, enc)
                     JISYFDW2(0, cnt + PNTF) = r.Substring(0, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
 
                         JISYFDW2(1, cnt + PNTF) = r.Substring(2, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")

@@ -19,7 +19,7 @@ Partial Public Class FPDCLASSjH30
 
             Dim ReadRecord() As String = Nothing
             Dim ReadLine As String = ""
-            ' Code page 932 is Shift-JIS. The layout is in bytes; DJIY0701FAL pads the name field so
+            ' Code page 932 is Shift-JIS. The layout is in bytes; PadNameField pads the name field so
             ' that the Substring positions below, which count characters, match it.
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
             ' The whole file is read into one string and the reader is closed before any parsing,
@@ -97,7 +97,7 @@ Partial Public Class FPDCLASSjH30
                         ' Header fields 1 to 7 have commas, single quotes, semicolons and double
                         ' quotes (Chr(34)) removed. The figures from row 8 onward are only
                         ' right-trimmed.
-                        ReadLine = DJIY0701FAL(ReadLine, enc)
+                        ReadLine = PadNameField(ReadLine, enc)
                         JISYFDW2(0, rec_idx + data_idx) = ReadLine.Substring(0, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "") '1:資金調達
                         JISYFDW2(1, rec_idx + data_idx) = ReadLine.Substring(2, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "") '2:手形等の資金化
                         JISYFDW2(2, rec_idx + data_idx) = ReadLine.Substring(4, 3).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "") '3:決算期
@@ -288,7 +288,7 @@ Partial Public Class FPDCLASSjH30
                             JISYFDW2(i, rec_idx + data_idx) = ""
                         Next
 
-                        ReadLine = DJIY0701FAL(ReadLine, enc)
+                        ReadLine = PadNameField(ReadLine, enc)
                         JISYFDW2(0, rec_idx + data_idx) = ReadLine.Substring(0, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "") '1:資金調達
                         JISYFDW2(1, rec_idx + data_idx) = ReadLine.Substring(2, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "") '2:手形等の資金化
                         JISYFDW2(2, rec_idx + data_idx) = ReadLine.Substring(4, 3).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "") '3:決算期
@@ -465,7 +465,7 @@ Partial Public Class FPDCLASSjH30
                             JISYFDW2(i, rec_idx + data_idx) = ""
                         Next
 
-                        ReadLine = DJIY0701FAL(ReadLine, enc)
+                        ReadLine = PadNameField(ReadLine, enc)
                         JISYFDW2(0, rec_idx + data_idx) = ReadLine.Substring(0, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "") '1:資金調達
                         JISYFDW2(1, rec_idx + data_idx) = ReadLine.Substring(2, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "") '2:手形等の資金化
                         JISYFDW2(2, rec_idx + data_idx) = ReadLine.Substring(4, 3).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "") '3:決算期

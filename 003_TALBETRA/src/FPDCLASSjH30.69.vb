@@ -21,7 +21,7 @@ Partial Public Class FPDCLASSjH30
             Dim rStr() As String = Nothing
             Dim rStr2 As String = ""
             Dim sr As System.IO.StreamReader
-            ' Code page 932 is Shift-JIS. The layout is in bytes; DJIY0701FAL pads the name field so
+            ' Code page 932 is Shift-JIS. The layout is in bytes; PadNameField pads the name field so
             ' that the Substring positions below, which count characters, match it.
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
             sr = New System.IO.StreamReader(gFILE, enc)
@@ -84,7 +84,7 @@ Partial Public Class FPDCLASSjH30
                         Next
                         ' Only the key and name fields in slots 0 to 6 lose commas, quotes and
                         ' semicolons. The amount fields only lose trailing spaces.
-                        rStr2 = DJIY0701FAL(rStr2, enc)
+                        rStr2 = PadNameField(rStr2, enc)
                         JISYFDW2(0, cnt + MAX) = rStr2.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                         JISYFDW2(1, cnt + MAX) = rStr2.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                         JISYFDW2(2, cnt + MAX) = rStr2.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
@@ -198,7 +198,7 @@ Partial Public Class FPDCLASSjH30
             Dim rStr() As String = Nothing
             Dim rStr2 As String = ""
             Dim sr As System.IO.StreamReader
-            ' Shift-JIS decoding. DJIY0701FAL makes the character offsets match the byte layout.
+            ' Shift-JIS decoding. PadNameField makes the character offsets match the byte layout.
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
             sr = New System.IO.StreamReader(gFILE, enc)
             Dim text As String = sr.ReadToEnd
@@ -251,7 +251,7 @@ Partial Public Class FPDCLASSjH30
                         For j = 0 To JISYFDW2.GetLength(0) - 1
                             JISYFDW2(j, cnt + MAX) = ""
                         Next
-                        rStr2 = DJIY0701FAL(rStr2, enc)
+                        rStr2 = PadNameField(rStr2, enc)
                         JISYFDW2(0, cnt + MAX) = rStr2.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                         JISYFDW2(1, cnt + MAX) = rStr2.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                         JISYFDW2(2, cnt + MAX) = rStr2.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")

@@ -66,14 +66,14 @@ Partial Public Class FPDCLASSjH30
 
                 ' Only fields 0 to 6 have commas, apostrophes, semicolons and double quotes
                 ' removed. Fields from 8 on are only trimmed.
-                WORK0 = DJIY0701FAL(WORK0, enc)
+                WORK0 = PadNameField(WORK0, enc)
                 JISYFDW2(0, ix2 + iX1) = WORK0.Substring(0, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")
                 JISYFDW2(1, ix2 + iX1) = WORK0.Substring(2, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")
                 JISYFDW2(2, ix2 + iX1) = WORK0.Substring(4, 3).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")
                 JISYFDW2(3, ix2 + iX1) = WORK0.Substring(7, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")
                 JISYFDW2(4, ix2 + iX1) = WORK0.Substring(9, 6).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")
                 JISYFDW2(5, ix2 + iX1) = WORK0.Substring(15, 1).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")
-                ' DJIY0701FAL pads the name field, so the character offsets match the byte layout.
+                ' PadNameField pads the name field, so the character offsets match the byte layout.
                 ' The last field ends at 956 + 13 = 969, so a shorter line throws. The Catch turns
                 ' that into False and puts the array back as it was before the call.
                 JISYFDW2(6, ix2 + iX1) = WORK0.Substring(16, 84).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace(Chr(34), "")

@@ -93,7 +93,7 @@ Partial Public Class FPDCLASSjH30
                         ' Column 7 is never set by any of the three readers.
                         JISYFDW2(c, vlngLINE + vlngFLG) = ""
                     Next
-                    strRecord = DJIY0701FAL(strRecord, objSJIS)
+                    strRecord = PadNameField(strRecord, objSJIS)
                     JISYFDW2(0, vlngLINE + vlngFLG) = strRecord.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")      'レコード種別
                     JISYFDW2(1, vlngLINE + vlngFLG) = strRecord.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")      'システムコード
                     JISYFDW2(2, vlngLINE + vlngFLG) = strRecord.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")      'データ区分
@@ -255,7 +255,7 @@ Partial Public Class FPDCLASSjH30
                         ' read as "" instead of Nothing.
                         JISYFDW2(c, vlngLINE + vlngFLG) = ""
                     Next
-                    strRecord = DJIY0701FAL(strRecord, objSJIS)
+                    strRecord = PadNameField(strRecord, objSJIS)
                     JISYFDW2(0, vlngLINE + vlngFLG) = strRecord.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")      'レコード種別
                     JISYFDW2(1, vlngLINE + vlngFLG) = strRecord.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")      'システムコード
                     JISYFDW2(2, vlngLINE + vlngFLG) = strRecord.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")      'データ区分
@@ -396,7 +396,7 @@ Partial Public Class FPDCLASSjH30
                         ' read as "" instead of Nothing.
                         JISYFDW2(c, vlngLINE + vlngFLG) = ""
                     Next
-                    strRecord = DJIY0701FAL(strRecord, objSJIS)
+                    strRecord = PadNameField(strRecord, objSJIS)
                     JISYFDW2(0, vlngLINE + vlngFLG) = strRecord.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")      'レコード種別
                     JISYFDW2(1, vlngLINE + vlngFLG) = strRecord.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")      'システムコード
                     JISYFDW2(2, vlngLINE + vlngFLG) = strRecord.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")      'データ区分

@@ -16,7 +16,7 @@ Partial Public Class FPDCLASSjH30
             Dim SAGYO_DATA() As String = Nothing
             Dim SAGYO_DATA_LINE As String = ""
 
-            ' Code page 932 is Shift-JIS. The layout is in bytes; DJIY0701FAL pads the name field so
+            ' Code page 932 is Shift-JIS. The layout is in bytes; PadNameField pads the name field so
             ' that the Substring positions below, which count characters, match it.
             Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(932)
             Dim objReader As New System.IO.StreamReader(gFILE, enc)
@@ -78,7 +78,7 @@ Partial Public Class FPDCLASSjH30
                     Next
                     ' Only fields 0 to 6 have commas, quotes and semicolons removed. Fields 8 and
                     ' up are only trimmed.
-                    SAGYO_DATA_LINE = DJIY0701FAL(SAGYO_DATA_LINE, enc)
+                    SAGYO_DATA_LINE = PadNameField(SAGYO_DATA_LINE, enc)
                     JISYFDW2(0, YFDWNOW + YFDWMAX) = SAGYO_DATA_LINE.Substring(0, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(1, YFDWNOW + YFDWMAX) = SAGYO_DATA_LINE.Substring(2, 2).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")
                     JISYFDW2(2, YFDWNOW + YFDWMAX) = SAGYO_DATA_LINE.Substring(4, 3).TrimEnd().Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "")

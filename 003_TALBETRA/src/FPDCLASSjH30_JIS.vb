@@ -422,14 +422,14 @@ Partial Public Class FPDCLASSjH30
                 Next
                 ' Each field is trimmed on the right only and loses commas, single and double
                 ' quotes and semicolons. Leading spaces are kept.
-                strDATA = DJIY0701FAL(strDATA, Enc)
+                strDATA = PadNameField(strDATA, Enc)
                 JISK042BW1(0, RECCNT + MAX_COL) = strDATA.Substring(0, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") '年度
                 JISK042BW1(1, RECCNT + MAX_COL) = strDATA.Substring(2, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") 'TCD
                 JISK042BW1(2, RECCNT + MAX_COL) = strDATA.Substring(4, 3).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") 'HCD
                 JISK042BW1(3, RECCNT + MAX_COL) = strDATA.Substring(7, 2).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") 'TUKI
                 JISK042BW1(4, RECCNT + MAX_COL) = strDATA.Substring(9, 6).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") 'SYUBETU
                 JISK042BW1(5, RECCNT + MAX_COL) = strDATA.Substring(15, 1).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") 'DIV
-                ' DJIY0701FAL pads the name field, so the character offsets match the byte layout.
+                ' PadNameField pads the name field, so the character offsets match the byte layout.
                 JISK042BW1(6, RECCNT + MAX_COL) = strDATA.Substring(16, 84).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") 'SEQ
                 JISK042BW1(7, RECCNT + MAX_COL) = strDATA.Substring(100, 13).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") 'J0011 
                 JISK042BW1(8, RECCNT + MAX_COL) = strDATA.Substring(113, 13).TrimEnd.Replace(",", "").Replace("'", "").Replace(";", "").Replace("""", "") 'J0012 
