@@ -214,7 +214,7 @@ Partial Public Class ClsPrtput
                     ' their text form must be a valid literal. No J0016 group is read and no
                     ' J3016nn column is written. A null value leaves an assignment without a value,
                     ' which is completed with NULL once this block is built.
-                    Dim intNumStart As Integer = sql.Length
+                    Dim nullPos As Integer = sql.Length
                     If dr("tb2_DIV") = 31 Then sql += ",J301101 =  " + dr("tb2_J0011").ToString
                     If dr("tb2_DIV") = 32 Then sql += ",J301102 =  " + dr("tb2_J0011").ToString
                     If dr("tb2_DIV") = 33 Then sql += ",J301103 =  " + dr("tb2_J0011").ToString
@@ -287,7 +287,7 @@ Partial Public Class ClsPrtput
                     If dr("tb2_DIV") = 37 Then sql += ",J301907 =  " + dr("tb2_J0019").ToString
                     If dr("tb2_DIV") = 38 Then sql += ",J301908 =  " + dr("tb2_J0019").ToString
                     If dr("tb2_DIV") = 39 Then sql += ",J301909 =  " + dr("tb2_J0019").ToString
-                    sql = sql.Substring(0, intNumStart) & Regex.Replace(sql.Substring(intNumStart), "=  (?=,|$)", "=  NULL")
+                    sql = sql.Substring(0, nullPos) & Regex.Replace(sql.Substring(nullPos), "=  (?=,|$)", "=  NULL")
 
                     ' The key values come from the tb1 side of the joined row. TCD and HCD are
                     ' appended bare, like TCD in the select.

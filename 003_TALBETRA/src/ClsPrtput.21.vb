@@ -256,7 +256,7 @@ Partial Public Class ClsPrtput
                     ' From here on each value goes in unquoted as its ToString text. That text
                     ' must therefore read as a numeric SQL literal, and the empty text of a NULL
                     ' is turned into NULL before the WHERE clause is added.
-                    Dim intNumStart As Integer = strUPDATE.Length
+                    Dim nullPos As Integer = strUPDATE.Length
                     If dr("tb2_DIV") = 46 Then
                         strUPDATE &= ",J401101 =  " + dr("tb2_J0011").ToString
                     End If
@@ -630,8 +630,8 @@ Partial Public Class ClsPrtput
                     End If
                     ' 20180514 資料作成 E N D
 
-                    Dim strNum As String = (strUPDATE.Substring(intNumStart) & ",").Replace("=  ,", "=  NULL,")
-                    strUPDATE = strUPDATE.Substring(0, intNumStart) & strNum.Substring(0, strNum.Length - 1)
+                    Dim strNum As String = (strUPDATE.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,")
+                    strUPDATE = strUPDATE.Substring(0, nullPos) & strNum.Substring(0, strNum.Length - 1)
                     strUPDATE &= " where NENDO = '" & dr("tb1_NENDO").ToString.Replace("'", "''") & "'"
                     strUPDATE &= " and TCD = " & dr("tb1_TCD")
                     strUPDATE &= " and HCD = " & dr("tb1_HCD") & ";"

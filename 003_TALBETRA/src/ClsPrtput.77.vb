@@ -264,7 +264,7 @@ Partial Public Class ClsPrtput
                             wkIns = wkIns + (",J101009 =  " & ("'" + Replace(.Item("tb2_J0010").ToString, "'", "''") + "'"))
                         End If
 
-                        Dim numStart As Integer = wkIns.Length
+                        Dim nullPos As Integer = wkIns.Length
                         ' From here on, the value's ToString text goes into the statement
                         ' unquoted, so it has to read as a SQL numeric literal. For example, a
                         ' value of 1234 becomes ",J101101 =  1234".
@@ -602,7 +602,7 @@ Partial Public Class ClsPrtput
                         End If
 
                         ' A numeric assignment left with no value is written as NULL.
-                        wkIns = wkIns.Substring(0, numStart) & System.Text.RegularExpressions.Regex.Replace(wkIns.Substring(numStart), "=  (?=,|$)", "=  NULL")
+                        wkIns = wkIns.Substring(0, nullPos) & System.Text.RegularExpressions.Regex.Replace(wkIns.Substring(nullPos), "=  (?=,|$)", "=  NULL")
                         ' The key is taken from the same joined row, so the update lands on the
                         ' summary row the values were joined to. NENDO is quoted with doubled
                         ' single quotes, as in the SET list, while TCD and HCD are written as

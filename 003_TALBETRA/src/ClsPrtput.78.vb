@@ -235,7 +235,7 @@ Partial Public Class ClsPrtput
                         sqlUpdate += ",J201009 =  " & "'" + dbReader("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
-                    Dim numStart As Integer = sqlUpdate.Length
+                    Dim nullPos As Integer = sqlUpdate.Length
                     '*****************以下 tb2_J0011をセット
 
                     If dbReader("tb2_DIV") = 10 Then
@@ -573,7 +573,7 @@ Partial Public Class ClsPrtput
 
 
                     ' A numeric assignment left with no value is written as NULL.
-                    sqlUpdate = sqlUpdate.Substring(0, numStart) & System.Text.RegularExpressions.Regex.Replace(sqlUpdate.Substring(numStart), "=  (?=,|$)", "=  NULL")
+                    sqlUpdate = sqlUpdate.Substring(0, nullPos) & System.Text.RegularExpressions.Regex.Replace(sqlUpdate.Substring(nullPos), "=  (?=,|$)", "=  NULL")
                     sqlUpdate += " where NENDO = '" & dbReader("tb1_NENDO") & "'" _
                               & " and TCD = " & dbReader("tb1_TCD") _
                               & " and HCD = " & dbReader("tb1_HCD") & ";"

@@ -246,7 +246,7 @@ Partial Public Class ClsPrtput
                         wSql += ",J301009 =  " & "'" + Rs("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
 
-                    Dim numStart As Integer = wSql.Length
+                    Dim nullPos As Integer = wSql.Length
                     '計　データⅠ　所属
                     If Rs("tb2_DIV") = 19 Then
                         ' J0011 to J0019 are appended as bare text, unlike J0010. A null leaves
@@ -590,7 +590,7 @@ Partial Public Class ClsPrtput
 
 
                     ' A numeric assignment left with no value is written as NULL.
-                    wSql = wSql.Substring(0, numStart) & System.Text.RegularExpressions.Regex.Replace(wSql.Substring(numStart), "=  (?=,|$)", "=  NULL")
+                    wSql = wSql.Substring(0, nullPos) & System.Text.RegularExpressions.Regex.Replace(wSql.Substring(nullPos), "=  (?=,|$)", "=  NULL")
                     ' The UPDATE targets the tb1 key of the current row, so only the summary row
                     ' that produced these values changes. NENDO is quoted and escaped as in the
                     ' select, while TCD and HCD go in unquoted.

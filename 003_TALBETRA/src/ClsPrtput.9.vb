@@ -294,7 +294,7 @@ Partial Public Class ClsPrtput
                     If dr.Item("tb2_DIV") = 15 Then
                         sSql2 += ",J101015 =  " & "'" + sComment + "'"
                     End If
-                    Dim iFigStart As Integer = sSql2.Length
+                    Dim nullPos As Integer = sSql2.Length
                     ' Figures go in unquoted, as their ToString text, so the master columns must
                     ' hold numbers. A null figure turns into an empty string here, and that empty
                     ' value is written as NULL before the where clause is added.
@@ -755,8 +755,8 @@ Partial Public Class ClsPrtput
                     ' slot. A full statement for DIV 2 looks like: UPDATE JISYFINP1 SET NENDO =
                     ' 'y',J101002 = 'text',J101102 = 5, ... ,J116102 = 0 where NENDO = 'y' and TCD
                     ' = t and HCD = h;
-                    Dim sFigures As String = (sSql2.Substring(iFigStart) & ",").Replace("=  ,", "=  NULL,")
-                    sSql2 = sSql2.Substring(0, iFigStart) & sFigures.Substring(0, sFigures.Length - 1)
+                    Dim sFigures As String = (sSql2.Substring(nullPos) & ",").Replace("=  ,", "=  NULL,")
+                    sSql2 = sSql2.Substring(0, nullPos) & sFigures.Substring(0, sFigures.Length - 1)
                     sSql2 += " where NENDO = '" & sNendo & "'"
                     sSql2 += " and TCD = " & dr.Item("tb1_TCD")
                     sSql2 += " and HCD = " & dr.Item("tb1_HCD") & ";"

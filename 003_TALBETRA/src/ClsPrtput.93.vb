@@ -226,7 +226,7 @@ Partial Public Class ClsPrtput
                         sqlupdate = sqlupdate + (",J101009 =  " & "'" + Replace(reader.Item("tb2_J0010").ToString, "'", "''") + "'")
                     End If
 
-                    Dim numStart As Integer = sqlupdate.Length
+                    Dim nullPos As Integer = sqlupdate.Length
                     If reader.Item("tb2_DIV") = 1 Then
                         sqlupdate = sqlupdate + ",J101101 =  " & reader.Item("tb2_J0011").ToString
                     End If
@@ -481,7 +481,7 @@ Partial Public Class ClsPrtput
 
 
                     ' A numeric assignment left with no value is written as NULL.
-                    sqlupdate = sqlupdate.Substring(0, numStart) & System.Text.RegularExpressions.Regex.Replace(sqlupdate.Substring(numStart), "=  (?=,|$)", "=  NULL")
+                    sqlupdate = sqlupdate.Substring(0, nullPos) & System.Text.RegularExpressions.Regex.Replace(sqlupdate.Substring(nullPos), "=  (?=,|$)", "=  NULL")
                     sqlupdate = sqlupdate + (" where NENDO = '" & Replace(reader.Item("tb1_NENDO").ToString, "'", "''") & "'" & " and TCD = " & reader.Item("tb1_TCD") & " and HCD = " & reader.Item("tb1_HCD") & ";")
 
                     db.ExecuteSql(sqlupdate, -1)

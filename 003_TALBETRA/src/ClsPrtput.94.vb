@@ -245,7 +245,7 @@ Partial Public Class ClsPrtput
                     If dr("tb2_DIV") = 18 Then
                         sqlUp += ",J201009 =  " & "'" + J07035FS6Literal(dr("tb2_J0010")) + "'"
                     End If
-                    Dim numStart As Integer = sqlUp.Length
+                    Dim nullPos As Integer = sqlUp.Length
                     ' From J0011 onward, values go in unquoted through ToString, so these targets
                     ' are written as numeric literals.
                     If dr("tb2_DIV") = 10 Then
@@ -492,7 +492,7 @@ Partial Public Class ClsPrtput
                         sqlUp = sqlUp & ",J201909 =  " & dr("tb2_J0019").ToString
                     End If
                     ' A numeric assignment left with no value is written as NULL.
-                    sqlUp = sqlUp.Substring(0, numStart) & System.Text.RegularExpressions.Regex.Replace(sqlUp.Substring(numStart), "=  (?=,|$)", "=  NULL")
+                    sqlUp = sqlUp.Substring(0, nullPos) & System.Text.RegularExpressions.Regex.Replace(sqlUp.Substring(nullPos), "=  (?=,|$)", "=  NULL")
                     ' The key comes from the same joined row, so each UPDATE targets exactly the
                     ' JISYFINP2 row that produced it. NENDO is quoted; TCD and HCD go in unquoted.
                     sqlUp += " where NENDO = " & "'" & J07035FS6Literal(dr("tb1_NENDO")) & "'" & " and TCD = " & dr("tb1_TCD") & " and HCD = " & dr("tb1_HCD") & ";"

@@ -225,7 +225,7 @@ Partial Public Class ClsPrtput
                     If dr("tb2_DIV") = 27 Then
                         upd += ",J301009 =  " & "'" + Replace(dr("tb2_J0010").ToString, "'", "''") + "'"
                     End If
-                    Dim numStart As Integer = upd.Length
+                    Dim nullPos As Integer = upd.Length
                     ' From here on, values are inserted unquoted, so J0011 to J0019 must format as
                     ' numbers. A null value formats as an empty string, which leaves "J301101 = ,"
                     ' in the statement, so such an assignment is written as NULL below.
@@ -448,7 +448,7 @@ Partial Public Class ClsPrtput
                     End If
 
                     ' A numeric assignment left with no value is written as NULL.
-                    upd = upd.Substring(0, numStart) & System.Text.RegularExpressions.Regex.Replace(upd.Substring(numStart), "=  (?=,|$)", "=  NULL")
+                    upd = upd.Substring(0, nullPos) & System.Text.RegularExpressions.Regex.Replace(upd.Substring(nullPos), "=  (?=,|$)", "=  NULL")
                     ' The key values come from the tb1 side of the same row. TCD and HCD are
                     ' unquoted and must format as numbers.
                     upd += " where NENDO = " & "'" & Replace(dr("tb1_NENDO").ToString, "'", "''") & "'" _

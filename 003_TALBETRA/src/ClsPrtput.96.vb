@@ -235,7 +235,7 @@ Partial Public Class ClsPrtput
                     If r.Item("tb2_DIV") = 36 Then
                         SQLs += ",J401009 =  " & "'" + r.Item("tb2_J0010").ToString.Replace("'", "''") + "'"
                     End If
-                    Dim numStart As Integer = SQLs.Length
+                    Dim nullPos As Integer = SQLs.Length
                     ' J0011 through J0019 are appended without quotes, so their text must be a
                     ' valid SQL number. A null renders as empty text, which leaves "=  ," in
                     ' the statement, so such an assignment is written as NULL below.
@@ -464,7 +464,7 @@ Partial Public Class ClsPrtput
                     End If
 
                     ' A numeric assignment left with no value is written as NULL.
-                    SQLs = SQLs.Substring(0, numStart) & System.Text.RegularExpressions.Regex.Replace(SQLs.Substring(numStart), "=  (?=,|$)", "=  NULL")
+                    SQLs = SQLs.Substring(0, nullPos) & System.Text.RegularExpressions.Regex.Replace(SQLs.Substring(nullPos), "=  (?=,|$)", "=  NULL")
                     ' The row is matched by the keys read from tb1, not by gﾈﾝﾄﾞ or
                     ' gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ. TCD and HCD are appended bare, so they must render as
                     ' numbers.

@@ -222,7 +222,7 @@ Partial Public Class ClsPrtput
                     If dr.Item("tb2_DIV") = 36 Then
                         wsql += "," & "J401009" & " =  " & "'" & Replace(dr.Item("tb2_J0010").ToString, "'", "''") & "'"
                     End If
-                    Dim numStart As Integer = wsql.Length
+                    Dim nullPos As Integer = wsql.Length
                     ' J0011 to J0019 go in unquoted as their ToString text, so each must render as
                     ' a valid SQL numeric literal. A null value leaves nothing after the equals
                     ' sign and is written as NULL below.
@@ -445,7 +445,7 @@ Partial Public Class ClsPrtput
                         wsql += "," & "J401909" & " =  " & dr.Item("tb2_J0019").ToString
                     End If
                     ' A numeric assignment left with no value is written as NULL.
-                    wsql = wsql.Substring(0, numStart) & System.Text.RegularExpressions.Regex.Replace(wsql.Substring(numStart), "=  (?=,|$)", "=  NULL")
+                    wsql = wsql.Substring(0, nullPos) & System.Text.RegularExpressions.Regex.Replace(wsql.Substring(nullPos), "=  (?=,|$)", "=  NULL")
                     ' The target row is found by the tb1 key. Because of the join, this key equals
                     ' the tb2 key that supplied the values. NENDO is quoted with its quotes
                     ' doubled, while TCD and HCD are placed unquoted as numbers.
