@@ -82,25 +82,25 @@ Partial Public Class ClsKousin
                     strINSSQL &= " ,J0045"
                     strINSSQL &= ")"
                     strINSSQL &= " values("
-                    strINSSQL += " '" + SqlTextStrict(dataReader.Item("tb1_NENDO")) + "'"
+                    strINSSQL += " '" + SqlTextConv(dataReader.Item("tb1_NENDO")) + "'"
                     ' Only TUKI maps DBNull to SQL null. The other text columns pass through
-                    ' SqlTextStrict, which turns DBNull into an empty string.
-                    strINSSQL += "," + If(IsDBNull(dataReader.Item("tb1_TUKI")), "null", "'" & SqlTextStrict(dataReader.Item("tb1_TUKI")) & "'")
+                    ' SqlTextConv, which turns DBNull into an empty string.
+                    strINSSQL += "," + If(IsDBNull(dataReader.Item("tb1_TUKI")), "null", "'" & SqlTextConv(dataReader.Item("tb1_TUKI")) & "'")
                     strINSSQL &= "," & dataReader.Item("tb1_TCD").ToString
                     strINSSQL &= "," & dataReader.Item("tb1_HCD").ToString
                     strINSSQL &= "," & dataReader.Item("tb1_DIV").ToString
-                    strINSSQL += ",'" + SqlTextStrict(dataReader.Item("tb1_CHKKEY")) + "'"
-                    strINSSQL += ",'" + SqlTextStrict(dataReader.Item("tb1_J0001")) + "'"
-                    strINSSQL += ",'" + SqlTextStrict(dataReader.Item("tb1_J0002")) + "'"
-                    strINSSQL += ",'" + SqlTextStrict(dataReader.Item("tb1_J0003")) + "'"
-                    strINSSQL += ",'" + SqlTextStrict(dataReader.Item("tb1_J0004")) + "'"
+                    strINSSQL += ",'" + SqlTextConv(dataReader.Item("tb1_CHKKEY")) + "'"
+                    strINSSQL += ",'" + SqlTextConv(dataReader.Item("tb1_J0001")) + "'"
+                    strINSSQL += ",'" + SqlTextConv(dataReader.Item("tb1_J0002")) + "'"
+                    strINSSQL += ",'" + SqlTextConv(dataReader.Item("tb1_J0003")) + "'"
+                    strINSSQL += ",'" + SqlTextConv(dataReader.Item("tb1_J0004")) + "'"
                     ' J0010 is stored in J0042, and the query already guarantees it is not empty.
-                    strINSSQL += ",'" + SqlTextStrict(dataReader.Item("tb1_J0010")) + "'"
+                    strINSSQL += ",'" + SqlTextConv(dataReader.Item("tb1_J0010")) + "'"
                     ' J0040 is this row's J0011 minus J0014, plus J0011-J0014 of the row with the
                     ' same year, prefecture and insurer at DIV+30. For example, 500 - 120 plus a
                     ' partner of 80 - 30 gives 430. The + 30 binds before the & concatenation, so
                     ' DIV 5 yields "DIV = 35"; written with & it would yield "DIV = 530".
-                    strINSSQL &= "," & (dataReader.Item("tb1_J0011") - dataReader.Item("tb1_J0014") + Refer2("JISY08F11A", "J0011-J0014", "NENDO = '" & SqlTextStrict(dataReader.Item("tb1_NENDO")) & "' And TCD = " & dataReader.Item("tb1_TCD") & " And HCD = " & dataReader.Item("tb1_HCD") & " And DIV = " & dataReader.Item("tb1_DIV") + 30, "")).ToString
+                    strINSSQL &= "," & (dataReader.Item("tb1_J0011") - dataReader.Item("tb1_J0014") + Refer2("JISY08F11A", "J0011-J0014", "NENDO = '" & SqlTextConv(dataReader.Item("tb1_NENDO")) & "' And TCD = " & dataReader.Item("tb1_TCD") & " And HCD = " & dataReader.Item("tb1_HCD") & " And DIV = " & dataReader.Item("tb1_DIV") + 30, "")).ToString
                     ' J0041 and J0044 are always written as 0; only J0040 is computed.
                     strINSSQL &= ",0"
                     strINSSQL &= "," & dataReader.Item("tb1_J0017").ToString
@@ -127,14 +127,6 @@ Partial Public Class ClsKousin
         End Try
 
         Return ret
-    End Function
-
-    ''' <summary>
-    ''' Doubles each single quote so the value stays inside one quoted SQL literal, for example
-    ''' O'Neil becomes O''Neil. A DBNull value gives an empty string.
-    ''' </summary>
-    Private Function SqlTextStrict(ByVal value As Object) As String
-        Return Convert.ToString(value).Replace("'", "''")
     End Function
 
     ''' <summary>

@@ -345,13 +345,13 @@ Partial Public Class ClsKousin
                     w_SQL2 = "UPDATE JISY07002B SET "
                     ' The DIV value is written as two digits to pick the target columns. DIV 3
                     ' writes J400103, J400203, J400303, J400403 and J404003, then J404103, J404403
-                    ' and J404503. Text values pass through QuoteTextStrict; a database null there gives
+                    ' and J404503. Text values pass through QuoteTextConv; a database null there gives
                     ' an empty string.
-                    w_SQL2 += " J4001" & w_buf.ToString("d2") & "='" + QuoteTextStrict(dtA.Item("tb2_J0001")) + "'"
-                    w_SQL2 += ",J4002" & w_buf.ToString("d2") & "='" + QuoteTextStrict(dtA.Item("tb2_J0002")) + "'"
-                    w_SQL2 += ",J4003" & w_buf.ToString("d2") & "='" + QuoteTextStrict(dtA.Item("tb2_J0003")) + "'"
-                    w_SQL2 += ",J4004" & w_buf.ToString("d2") & "='" + QuoteTextStrict(dtA.Item("tb2_J0004")) + "'"
-                    w_SQL2 += ",J4040" & w_buf.ToString("d2") & "='" + QuoteTextStrict(dtA.Item("tb2_J0040")) + "'"
+                    w_SQL2 += " J4001" & w_buf.ToString("d2") & "='" + QuoteTextConv(dtA.Item("tb2_J0001")) + "'"
+                    w_SQL2 += ",J4002" & w_buf.ToString("d2") & "='" + QuoteTextConv(dtA.Item("tb2_J0002")) + "'"
+                    w_SQL2 += ",J4003" & w_buf.ToString("d2") & "='" + QuoteTextConv(dtA.Item("tb2_J0003")) + "'"
+                    w_SQL2 += ",J4004" & w_buf.ToString("d2") & "='" + QuoteTextConv(dtA.Item("tb2_J0004")) + "'"
+                    w_SQL2 += ",J4040" & w_buf.ToString("d2") & "='" + QuoteTextConv(dtA.Item("tb2_J0040")) + "'"
                     ' The numeric fields are written unquoted, exactly as converted to text.
                     w_SQL2 += ",J4041" & w_buf.ToString("d2") & "=" & dtA.Item("tb2_J0041")
                     w_SQL2 += ",J4044" & w_buf.ToString("d2") & "=" & dtA.Item("tb2_J0044")
@@ -381,14 +381,6 @@ Partial Public Class ClsKousin
         End Try
 
         Return flgSeikyu
-    End Function
-
-    ''' <summary>
-    ''' Doubles each apostrophe so the value can sit inside a quoted SQL literal: O'B becomes O''B.
-    ''' A database null gives an empty string.
-    ''' </summary>
-    Private Function QuoteTextStrict(ByVal value As Object) As String
-        Return Convert.ToString(value).Replace("'", "''")
     End Function
 
 End Class
