@@ -1,4 +1,3 @@
-Imports System.Text.RegularExpressions
 Imports ZALVANEX
 
 ''' <summary>
@@ -214,72 +213,12 @@ Public Class FormJobTests
         w.Get("/ZALVANEX/GPRINT.aspx?P=G")
         w.Post(Nothing)
         Assert.StartsWith("/pdfout/", w.Url.AbsolutePath)
-        Using c As New Net.Http.HttpClient
-            Dim text As String = PdfText(c.GetByteArrayAsync(w.Url).Result)
-            Assert.Contains("GB0印101", text)
-            Assert.Contains("tb1_g0b071=4321", text)
-        End Using
+        Dim text As String = PrintJobTests.PdfText(w.Bytes)
+        Assert.Contains("GB0印101", text)
+        Assert.Contains("tb1_g0b071=4321", text)
         w.Get("/ZALVANEX/GB0印101.aspx")
         Assert.StartsWith("%PDF", w.Html)
     End Sub
-
-    ''' <summary>PDF の文字：本文の文字列（グリフ番号２バイトずつ）を、埋め込みフォントの ToUnicode（bfrange）で文字に戻す</summary>
-    Private Shared Function PdfText(ByVal pdf As Byte()) As String
-        Dim reader As New iTextSharp.text.pdf.PdfReader(pdf)
-        Dim map As New Dictionary(Of Integer, Char)
-        For i As Integer = 1 To reader.XrefSize - 1
-            Dim st As iTextSharp.text.pdf.PRStream = TryCast(reader.GetPdfObject(i), iTextSharp.text.pdf.PRStream)
-            If st Is Nothing Then Continue For
-            Dim cmap As String = Text.Encoding.ASCII.GetString(iTextSharp.text.pdf.PdfReader.GetStreamBytes(st))
-            For Each m As Match In Regex.Matches(cmap, "<([0-9A-Fa-f]{4})>\s*<([0-9A-Fa-f]{4})>\s*<([0-9A-Fa-f]{4})>")
-                Dim g0 As Integer = Convert.ToInt32(m.Groups(1).Value, 16)
-                For g As Integer = g0 To Convert.ToInt32(m.Groups(2).Value, 16)
-                    map(g) = ChrW(Convert.ToInt32(m.Groups(3).Value, 16) + g - g0)
-                Next
-            Next
-        Next
-        Dim sb As New Text.StringBuilder
-        For p As Integer = 1 To reader.NumberOfPages
-            Dim c() As Byte = reader.GetPageContent(p)
-            Dim i As Integer = 0
-            While i < c.Length
-                If c(i) = 40 Then                               '( … ) の文字列。\ の後は改行など１文字か８進の数
-                    Dim b As New List(Of Integer)
-                    i += 1
-                    While c(i) <> 41
-                        If c(i) = 92 Then
-                            i += 1
-                            Dim k As Integer = "nrtbf".IndexOf(ChrW(c(i)))
-                            If k >= 0 Then
-                                b.Add({10, 13, 9, 8, 12}(k))
-                            ElseIf c(i) >= 48 AndAlso c(i) <= 55 Then
-                                Dim o As Integer = 0
-                                Dim n As Integer = 0
-                                While n < 3 AndAlso c(i) >= 48 AndAlso c(i) <= 55
-                                    o = o * 8 + c(i) - 48
-                                    i += 1
-                                    n += 1
-                                End While
-                                i -= 1
-                                b.Add(o)
-                            Else
-                                b.Add(c(i))
-                            End If
-                        Else
-                            b.Add(c(i))
-                        End If
-                        i += 1
-                    End While
-                    For n As Integer = 0 To b.Count - 2 Step 2
-                        Dim ch As Char
-                        sb.Append(If(map.TryGetValue(b(n) * 256 + b(n + 1), ch), ch, "?"c))
-                    Next
-                End If
-                i += 1
-            End While
-        Next
-        Return sb.ToString
-    End Function
 
     ''' <summary>時間切れの印刷ページ（GB0印822）はログインへ戻し、空の Param を残さないので、同じセッションで開くメニューもログインへ戻る</summary>
     <Fact>

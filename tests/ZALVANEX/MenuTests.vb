@@ -59,7 +59,7 @@ Public NotInheritable Class ZalvanexMenu
         Return Regex.Matches(w.Html, "window\.open\('([^']*)'").Cast(Of Match).Select(Function(m) m.Groups(1).Value).ToList
     End Function
 
-    ''' <summary>印刷の別窓（GPRINT）を開き、自分へのポストで印刷して結合 PDF へ移る。PDF の文字（ISO-8859-1）を返す</summary>
+    ''' <summary>印刷の別窓（GPRINT）を開き、自分へのポストで印刷して結合 PDF へ移る。その PDF の本体（w.Html）を返す</summary>
     Public Shared Function Print(ByVal w As WebForm, ByVal url As String) As String
         w.Get("/ZALVANEX/" & url)
         w.Post(Nothing)
