@@ -7,7 +7,7 @@ Imports System.IO
 Public Class ClsCommon2
     Inherits ClsCommon
 
-    ''' <summary>和暦の元号表を引く DSN（既定 kokuho）</summary>
+    ''' <summary>呼び出し側が開いた DSN（clsPrintJ が書く。ClsCommon の機能は読まず kokuho に接続する）</summary>
     Public gDsn As String = "kokuho"
 
     ''' <summary>進行ファイルを状態１行で書き換える</summary>
