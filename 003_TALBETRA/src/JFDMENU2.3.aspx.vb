@@ -43,7 +43,7 @@ Partial Public Class JFDMENU2
                 DWNAME.Value = ""
                 DWPATH.Value = ""
 
-                If Not IsWorkPathFile(wPath) Then
+                If Not String.Equals(wPath, CType(Session.Item("JFDMENU2_DWPATH"), String)) OrElse Not IsWorkPathFile(wPath) Then
                     Exit Sub
                 End If
 
@@ -357,6 +357,7 @@ Partial Public Class JFDMENU2
 
                 DWNAME.Value = wstrLHA
                 DWPATH.Value = wPATH & "\" & wFOLD & "\" & wstrLHA
+                Session.Item("JFDMENU2_DWPATH") = DWPATH.Value
 
                 処理.Value = "ダウンロード"
 

@@ -252,6 +252,7 @@ Partial Public Class JMENU1
             Try
                 DWNAME.Value = ""
                 DWPATH.Value = ""
+                If Not String.Equals(Dwnload, CType(Session.Item("JMENU1_DWPATH"), String)) Then Exit Try
 
                 'ダウンロードファイル名称とパスを設定
                 With System.Web.HttpContext.Current.Response

@@ -352,6 +352,7 @@ Partial Public Class JMENU1
                 ' folder string as the export call.
                 DWNAME.Value = CSV.Value
                 DWPATH.Value = ワークフォルダ & "\" & 出力フォルダ & "\" & CSV.Value
+                Session.Item("JMENU1_DWPATH") = DWPATH.Value
                 処理.Value = "ダウンロード"
             End If
 

@@ -17,7 +17,7 @@ Partial Public Class JFDMENU1
             Dim f1 As String = DWNAME.Value
             Dim f As String = DWPATH.Value
             Try
-                If Not 出力ファイル確認(f, f1) Then
+                If Not String.Equals(f, CType(Session.Item("JFDMENU1_DWPATH"), String)) OrElse Not 出力ファイル確認(f, f1) Then
                     Exit Try
                 End If
                 If 出力先1.Checked = True Then '作成
@@ -382,6 +382,7 @@ Partial Public Class JFDMENU1
 
             DWNAME.Value = FileName
             DWPATH.Value = WorkPath + "\" + Workdir & "\" & FileName
+            Session.Item("JFDMENU1_DWPATH") = DWPATH.Value
             処理.Value = "ダウンロード"
             cm.Log_Put(userid.Value, NENDO, NENDO, HNAME.Text, "実績報告", "データ出力処理（正常終了）", "")
         Catch ex2 As ThreadAbortException
