@@ -306,8 +306,8 @@ Partial Public Class FPDCLASSjH30
                         sSQL = sSQL & ",J4205 = " & Val(ItmDat(40))
                         sSQL = sSQL & ",J4211 = " & Val(ItmDat(41))
                         sSQL = sSQL & ",J4215 = " & Val(ItmDat(42))
-                        sSQL = sSQL & ",J1191 = " & ワーク参照2("JISYFDW2", "DATA63", "様式=Y06003 AND REC=01 AND NENDO=" & JISYFDW2(0, i) & " AND TCD=" & JISYFDW2(1, i) & " AND HCD=" & JISYFDW2(2, i), 1)
-                        sSQL = sSQL & ",J2191 = " & ワーク参照2("JISYFDW2", "DATA39", "様式=Y06003 AND REC=02 AND NENDO=" & JISYFDW2(0, i) & " AND TCD=" & JISYFDW2(1, i) & " AND HCD=" & JISYFDW2(2, i), 1)
+                        sSQL = sSQL & ",J1191 = " & Val(ワーク参照2("JISYFDW2", "DATA63", "様式=Y06003 AND REC=01 AND NENDO=" & JISYFDW2(0, i) & " AND TCD=" & JISYFDW2(1, i) & " AND HCD=" & JISYFDW2(2, i), 1))
+                        sSQL = sSQL & ",J2191 = " & Val(ワーク参照2("JISYFDW2", "DATA39", "様式=Y06003 AND REC=02 AND NENDO=" & JISYFDW2(0, i) & " AND TCD=" & JISYFDW2(1, i) & " AND HCD=" & JISYFDW2(2, i), 1))
                         sSQL = sSQL & ",J3191 = " & Val(JISYFDW2(46, i))  '-合計被保険者数
                         sSQL = sSQL & ",J4191 = " & Val(ItmDat(38))
                         sSQL = sSQL & ",J5191 = " & Val(ItmDat(43))
@@ -750,8 +750,8 @@ Partial Public Class FPDCLASSjH30
                             sSQL = sSQL & "," & Val(ItmDat(40))
                             sSQL = sSQL & "," & Val(ItmDat(41))
                             sSQL = sSQL & "," & Val(ItmDat(42))
-                            sSQL = sSQL & "," & ワーク参照2("JISYFDW2", "DATA63", "様式=Y06003 AND REC=01 AND NENDO=" & JISYFDW2(0, i) & " AND TCD=" & JISYFDW2(1, i) & " AND HCD=" & JISYFDW2(2, i), 1)
-                            sSQL = sSQL & "," & ワーク参照2("JISYFDW2", "DATA39", "様式=Y06003 AND REC=02 AND NENDO=" & JISYFDW2(0, i) & " AND TCD=" & JISYFDW2(1, i) & " AND HCD=" & JISYFDW2(2, i), 1)
+                            sSQL = sSQL & "," & Val(ワーク参照2("JISYFDW2", "DATA63", "様式=Y06003 AND REC=01 AND NENDO=" & JISYFDW2(0, i) & " AND TCD=" & JISYFDW2(1, i) & " AND HCD=" & JISYFDW2(2, i), 1))
+                            sSQL = sSQL & "," & Val(ワーク参照2("JISYFDW2", "DATA39", "様式=Y06003 AND REC=02 AND NENDO=" & JISYFDW2(0, i) & " AND TCD=" & JISYFDW2(1, i) & " AND HCD=" & JISYFDW2(2, i), 1))
 
                             sSQL = sSQL & "," & Val(JISYFDW2(46, i))
                             sSQL = sSQL & "," & Val(ItmDat(38))

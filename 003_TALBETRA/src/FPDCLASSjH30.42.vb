@@ -194,9 +194,9 @@ Partial Public Class FPDCLASSjH30
                         '"自己負担額2月未満"
                         Text &= ",J3215 = " & Val(JISYFDW2(50, I))
                         '"計78"
-                        Text &= ",J2191 = " & ワーク参照2("JISYFDW2", "DATA39",
+                        Text &= ",J2191 = " & Val(ワーク参照2("JISYFDW2", "DATA39",
                                    "様式=Y06004 AND REC=01 AND NENDO=" & JISYFDW2(0, I) &
-                                   " AND TCD=" & JISYFDW2(1, I) & " AND HCD=" & JISYFDW2(2, I), 1)
+                                   " AND TCD=" & JISYFDW2(1, I) & " AND HCD=" & JISYFDW2(2, I), 1))
                         '"その他(特掲自己負担額"
                         Text &= ",J3191 = " & Val(JISYFDW2(46, I))
                         '"医科合計7"
@@ -452,9 +452,9 @@ Partial Public Class FPDCLASSjH30
                             Text &= "," & Val(JISYFDW2(48, I)) '"本年度6月入院"
                             Text &= "," & Val(JISYFDW2(49, I)) '"本年度11月入院"
                             Text &= "," & Val(JISYFDW2(50, I)) '"自己負担額2月未満"
-                            Text &= "," & ワーク参照2("JISYFDW2", "DATA39",
+                            Text &= "," & Val(ワーク参照2("JISYFDW2", "DATA39",
                                             "様式=Y06004 AND REC=01 AND NENDO=" & JISYFDW2(0, I) &
-                                            " AND TCD=" & JISYFDW2(1, I) & " AND HCD=" & JISYFDW2(2, I), 1)  '"計78"
+                                            " AND TCD=" & JISYFDW2(1, I) & " AND HCD=" & JISYFDW2(2, I), 1))  '"計78"
                             Text &= "," & Val(JISYFDW2(46, I)) '"その他(特掲自己負担額7"
                             Text &= "," & Val(JISYFDW2(51, I)) '"医科合計7"
                             Text &= "," & Val(JISYFDW2(52, I)) '"10月分レセ合計7"

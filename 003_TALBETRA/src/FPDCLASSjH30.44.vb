@@ -353,10 +353,10 @@ Partial Public Class FPDCLASSjH30
                 SQLSTR = SQLSTR & ",J4211 = " & Val(W地域支援事業名1(41))
                 SQLSTR = SQLSTR & ",J4215 = " & Val(W地域支援事業名1(42))
                 ' This takes DATA63 of the REC 01 row and DATA39 of the REC 02 row for the same
-                ' year, prefecture and insurer. The result is joined in unquoted, so it must
-                ' already be a SQL literal.
-                SQLSTR = SQLSTR & ",J1191 = " & ワーク参照2("JISYFDW2", "DATA63", "様式=Y06005 AND REC=01 AND NENDO=" & JISYFDW2(0, IntI) & " AND TCD=" & JISYFDW2(1, IntI) & " AND HCD=" & JISYFDW2(2, IntI), 1)
-                SQLSTR = SQLSTR & ",J2191 = " & ワーク参照2("JISYFDW2", "DATA39", "様式=Y06005 AND REC=02 AND NENDO=" & JISYFDW2(0, IntI) & " AND TCD=" & JISYFDW2(1, IntI) & " AND HCD=" & JISYFDW2(2, IntI), 1)
+                ' year, prefecture and insurer. Val makes each a number, so a blank or missing cell
+                ' gives 0.
+                SQLSTR = SQLSTR & ",J1191 = " & Val(ワーク参照2("JISYFDW2", "DATA63", "様式=Y06005 AND REC=01 AND NENDO=" & JISYFDW2(0, IntI) & " AND TCD=" & JISYFDW2(1, IntI) & " AND HCD=" & JISYFDW2(2, IntI), 1))
+                SQLSTR = SQLSTR & ",J2191 = " & Val(ワーク参照2("JISYFDW2", "DATA39", "様式=Y06005 AND REC=02 AND NENDO=" & JISYFDW2(0, IntI) & " AND TCD=" & JISYFDW2(1, IntI) & " AND HCD=" & JISYFDW2(2, IntI), 1))
                 SQLSTR = SQLSTR & ",J3191 = " & Val(JISYFDW2(46, IntI))
                 SQLSTR = SQLSTR & ",J4191 = " & Val(W地域支援事業名1(38))
                 SQLSTR = SQLSTR & ",J5191 = " & Val(W地域支援事業名1(43))
@@ -786,8 +786,8 @@ Partial Public Class FPDCLASSjH30
                     SQLSTR = SQLSTR & "," & Val(W地域支援事業名1(40))
                     SQLSTR = SQLSTR & "," & Val(W地域支援事業名1(41))
                     SQLSTR = SQLSTR & "," & Val(W地域支援事業名1(42))
-                    SQLSTR = SQLSTR & "," & ワーク参照2("JISYFDW2", "DATA63", "様式=Y06005 AND REC=01 AND NENDO=" & JISYFDW2(0, IntI) & " AND TCD=" & JISYFDW2(1, IntI) & " AND HCD=" & JISYFDW2(2, IntI), 1)
-                    SQLSTR = SQLSTR & "," & ワーク参照2("JISYFDW2", "DATA39", "様式=Y06005 AND REC=02 AND NENDO=" & JISYFDW2(0, IntI) & " AND TCD=" & JISYFDW2(1, IntI) & " AND HCD=" & JISYFDW2(2, IntI), 1)
+                    SQLSTR = SQLSTR & "," & Val(ワーク参照2("JISYFDW2", "DATA63", "様式=Y06005 AND REC=01 AND NENDO=" & JISYFDW2(0, IntI) & " AND TCD=" & JISYFDW2(1, IntI) & " AND HCD=" & JISYFDW2(2, IntI), 1))
+                    SQLSTR = SQLSTR & "," & Val(ワーク参照2("JISYFDW2", "DATA39", "様式=Y06005 AND REC=02 AND NENDO=" & JISYFDW2(0, IntI) & " AND TCD=" & JISYFDW2(1, IntI) & " AND HCD=" & JISYFDW2(2, IntI), 1))
                     SQLSTR = SQLSTR & "," & Val(JISYFDW2(46, IntI))
                     SQLSTR = SQLSTR & "," & Val(W地域支援事業名1(38))
                     SQLSTR = SQLSTR & "," & Val(W地域支援事業名1(43))

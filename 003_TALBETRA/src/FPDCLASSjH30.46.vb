@@ -322,8 +322,8 @@ Partial Public Class FPDCLASSjH30
                         FIL_NO &= ",J4211 = " & Val(WW_DATA04(41))
                         FIL_NO &= ",J4215 = " & Val(WW_DATA04(42))
 
-                        FIL_NO &= ",J1191 = " & ワーク参照2("JISYFDW2", "DATA63", "様式=Y06006 AND REC=01 AND NENDO=" & JISYFDW2(0, i) & " AND TCD=" & JISYFDW2(1, i) & " AND HCD=" & JISYFDW2(2, i), 1)
-                        FIL_NO &= ",J2191 = " & ワーク参照2("JISYFDW2", "DATA39", "様式=Y06006 AND REC=02 AND NENDO=" & JISYFDW2(0, i) & " AND TCD=" & JISYFDW2(1, i) & " AND HCD=" & JISYFDW2(2, i), 1)
+                        FIL_NO &= ",J1191 = " & Val(ワーク参照2("JISYFDW2", "DATA63", "様式=Y06006 AND REC=01 AND NENDO=" & JISYFDW2(0, i) & " AND TCD=" & JISYFDW2(1, i) & " AND HCD=" & JISYFDW2(2, i), 1))
+                        FIL_NO &= ",J2191 = " & Val(ワーク参照2("JISYFDW2", "DATA39", "様式=Y06006 AND REC=02 AND NENDO=" & JISYFDW2(0, i) & " AND TCD=" & JISYFDW2(1, i) & " AND HCD=" & JISYFDW2(2, i), 1))
                         FIL_NO &= ",J3191 = " & Val(JISYFDW2(46, i))
                         FIL_NO &= ",J4191 = " & Val(WW_DATA04(38))
                         FIL_NO &= ",J5191 = " & Val(WW_DATA04(43))
@@ -750,8 +750,8 @@ Partial Public Class FPDCLASSjH30
                             FIL_NO &= "," & Val(WW_DATA04(41))
                             FIL_NO &= "," & Val(WW_DATA04(42))
 
-                            FIL_NO &= "," & ワーク参照2("JISYFDW2", "DATA63", "様式=Y06006 AND REC=01 AND NENDO=" & JISYFDW2(0, i) & " AND TCD=" & JISYFDW2(1, i) & " AND HCD=" & JISYFDW2(2, i), 1)
-                            FIL_NO &= "," & ワーク参照2("JISYFDW2", "DATA39", "様式=Y06006 AND REC=02 AND NENDO=" & JISYFDW2(0, i) & " AND TCD=" & JISYFDW2(1, i) & " AND HCD=" & JISYFDW2(2, i), 1)
+                            FIL_NO &= "," & Val(ワーク参照2("JISYFDW2", "DATA63", "様式=Y06006 AND REC=01 AND NENDO=" & JISYFDW2(0, i) & " AND TCD=" & JISYFDW2(1, i) & " AND HCD=" & JISYFDW2(2, i), 1))
+                            FIL_NO &= "," & Val(ワーク参照2("JISYFDW2", "DATA39", "様式=Y06006 AND REC=02 AND NENDO=" & JISYFDW2(0, i) & " AND TCD=" & JISYFDW2(1, i) & " AND HCD=" & JISYFDW2(2, i), 1))
                             FIL_NO &= "," & Val(JISYFDW2(46, i))
                             FIL_NO &= "," & Val(WW_DATA04(38))
                             FIL_NO &= "," & Val(WW_DATA04(43))

@@ -106,6 +106,29 @@ Public Class FdJobTests
         Assert.Equal(1, CInt(TestDb.Value("SELECT MIN(完了F) FROM 状況F WHERE TCD = 35 AND HCD = 377 AND NENDO = ? AND DIV = 'J'", 年度)))
     End Sub
 
+    ''' <summary>市の読込：JIS06300（第三表）の識別 01 の計（DATA63）が空白の書庫を読み終え、JISY07002 の J1191 を 0、J2191 を識別 02 の値にする</summary>
+    <Fact>
+    Public Sub FD読込_第三表の空白の計を0で読む()
+        TestDb.Exec("DELETE FROM JISY07002 WHERE TCD = 35")
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "fd35_" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(dir)
+        File.WriteAllText(Path.Combine(dir, "JIS01000"), 記録("101", "01", "000000", 金額(2468)) & vbCrLf, SJIS)
+        File.WriteAllText(Path.Combine(dir, "JIS05000"), 記録("101", "01", 金額(111)) & vbCrLf, SJIS)
+        File.WriteAllText(Path.Combine(dir, "JIS06300"), 記録("101", "01", New String("0"c, 761) & Space(13)) & vbCrLf & 記録("101", "02", New String("0"c, 467) & 金額(39)) & vbCrLf &
+                          記録("101", "03") & vbCrLf & 記録("101", "04") & vbCrLf, SJIS)
+        Lha("ao5", Path.Combine(dir, "up.lzh"), dir, "JIS01000", "JIS05000", "JIS06300")
+
+        Dim w As WebForm = Open("JMENU1", 101)
+        w.Post("データ入出力")
+        w.Post(Nothing, Values("入出_G", "入出2", "__EVENTTARGET", "入出2"))
+        w.PostFile("事業月報保険者", "FileUp市", "dj351012022.lzh", File.ReadAllBytes(Path.Combine(dir, "up.lzh")))
+        w.Post("Button4")
+        w.Post("実行ボタン")
+        実行中まで(w)
+        Assert.Equal(0D, CDec(TestDb.Value("SELECT J1191 FROM JISY07002 WHERE TCD = 35 AND HCD = 101 AND NENDO = ?", 年度)))
+        Assert.Equal(39D, CDec(TestDb.Value("SELECT J2191 FROM JISY07002 WHERE TCD = 35 AND HCD = 101 AND NENDO = ?", 年度)))
+    End Sub
+
     ''' <summary>往復：保険者がネットワーク報告した書庫を、空にした年度へ県が読み込むと同じ値に戻る</summary>
     <Fact>
     Public Sub FD往復_ネットワーク報告を読み戻す()
